@@ -1,0 +1,13 @@
+Imports System.Runtime.InteropServices
+
+Namespace Aprovacao.Enumeradores
+''' <summary>
+''' ComVisible exposes this enum to COM callers; Pendentes is 0.
+''' </summary>
+<ComVisible(True)>
+Public Enum EnTipoConsultaAprovacao
+    Pendentes
+    PendentesNaEstrutura
+    Aprovados
+End Enum
+End Namespace

@@ -1,0 +1,12 @@
+Imports System.Runtime.InteropServices
+
+Namespace Aprovacao.Enumeradores
+''' <summary>
+''' Visible to COM; Material is 1 and Servicos 2, so zero names no member.
+''' </summary>
+<ComVisible(True)>
+Public Enum TipoRequisicaoCompra
+    Material = 1
+    Servicos
+End Enum
+End Namespace

@@ -1,0 +1,92 @@
+Imports Talledex.UAU.Repo
+Imports UAUADODB
+
+Namespace ConsultasGerais
+<Runtime.InteropServices.ClassInterface(Runtime.InteropServices.ClassInterfaceType.AutoDual)> _
+Partial Public Class EscolhaTipoParametroQuestionario
+    Implements IEscolhaTipoParametro
+
+    Public Property ItensSelecionados() As ListItensSelecionados
+        Get
+            Return _ItensSelecionados
+        End Get
+        Set(value As ListItensSelecionados)
+            _ItensSelecionados = value
+        End Set
+    End Property
+
+    Public Property MultiSelecao As Boolean Implements IEscolhaTipoParametro.MultiSelecao
+
+    Public Property Numero As String Implements IEscolhaTipoParametro.Numero
+
+    Public Property Restrito As Boolean Implements IEscolhaTipoParametro.Restrito
+
+
+    ''' <summary>
+    ''' The text is 21 &amp; " - " &amp; "Questionário - Nome", which gives "21 - Questionário -
+    ''' Nome".
+    ''' </summary>
+    Public ReadOnly Property Descricao As String Implements IEscolhaTipoParametro.Descricao
+        Get
+            Return 21 & " - " & "Questionário - Nome"
+        End Get
+    End Property
+
+    ''' <summary>
+    ''' Returns the description Descr_Form, not Num_Form, so the chosen items are questionnaire
+    ''' names even though both columns are shown.
+    ''' </summary>
+    Public ReadOnly Property ColunaRetorno As System.Collections.Generic.List(Of String) Implements IEscolhaTipoParametro.ColunaRetorno
+        Get
+            Dim lista As New Collections.Generic.List(Of String)
+            lista.Add("Descr_Form")
+            Return lista
+        End Get
+    End Property
+
+    ''' <summary>
+    ''' No extra query parameters, so callers get Nothing rather than an empty list.
+    ''' </summary>
+    Public ReadOnly Property ParametrosDaConsulta() As ListParametroConsulta
+        Get
+            Return Nothing
+        End Get
+    End Property
+
+    Public ReadOnly Property ColunasDaConsulta() As ListColunaParametro
+        Get
+            ' Filled only while empty, so repeated reads reuse one list without duplicates.
+            If IsNothing(listaColunas) OrElse listaColunas.Count <= 0 Then
+                Dim coluna As New ColunaTipoParametro("Número", "Num_Form", 90, System.Type.GetType("String"))
+                listaColunas.Add(coluna)
+                coluna = New ColunaTipoParametro("Descrição", "Descr_Form", 300, System.Type.GetType("String"))
+                listaColunas.Add(coluna)
+            End If
+            Return listaColunas
+        End Get
+    End Property
+
+    Public ReadOnly Property ItensSelecionadosFormatados As String Implements IEscolhaTipoParametro.ItensSelecionadosFormatados
+        Get
+            ' Names use ComAspasSeparandoCampos, while the questionnaire code lookup uses
+            ' PadraoSemAspas.
+            Return FormatarValoresSelecionados.ComAspasSeparandoCampos(Me.ItensSelecionados)
+        End Get
+    End Property
+
+    Sub New()
+        _parametros = New ListParametroConsulta
+        listaColunas = New ListColunaParametro
+    End Sub
+
+    ''' <summary>
+    ''' Same source as the code lookup: every form from a new GerQuestionario.
+    ''' </summary>
+    Public Function BuscarDados(parametros As ListParametroConsulta) As Recordset
+        Dim genQuestionario As New GerQuestionario
+        Dim rst As Recordset = genQuestionario.ConsultarTodosFormularios().DefaultView
+        Return rst
+    End Function
+
+End Class
+End Namespace

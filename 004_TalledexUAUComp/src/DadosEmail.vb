@@ -1,0 +1,32 @@
+''' <summary>
+''' Sender, recipients, subject, body, option flags held as Integer, and attachment bytes of one
+''' e-mail.
+''' </summary>
+Public Class DadosEmail
+    Public Property selectedRemetente As EmailDestinatario
+    ''' <summary>
+    ''' Starts as Nothing, as does selectedCopiaOculta, until a list is assigned.
+    ''' </summary>
+    Public Property selectedDestinatarios As List(Of EmailDestinatario)
+    Public Property AssuntoEmail As String
+    Public Property CorpoEmail As String
+    Public Property ConfirmacaoLeitura As Integer
+    Public Property ConfirmacaoEntrega As Integer
+    Public Property AdicionarCopiaOculta As Integer
+    Public Property selectedCopiaOculta As List(Of EmailDestinatario)
+    Public Property AnexoNoCorpoEmail As Integer
+    Public Property FormatoAnexo As Integer
+
+    Public Property NomeAnexo As String
+    Public Property RelComVinculos As Integer
+    Public Property RetornoEmail As String
+    Public Property AnexoByteArray As Byte()
+
+End Class
+
+Public Class EmailDestinatario
+    Public Property nome As String
+    Public Property email As String
+    Public Property identificador As String
+    Public Property tipo As String
+End Class

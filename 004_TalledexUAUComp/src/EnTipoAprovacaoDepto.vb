@@ -1,0 +1,41 @@
+''' <summary>
+''' Values do not match EnTipoAprovacao. From Medicao on, each is one lower here, since
+''' EnTipoAprovacao has two PedidoDeCompra members.
+''' </summary>
+Public Enum EnTipoAprovacaoDepto
+    ContratoServMat
+    PedidoCompra
+    Medicao
+    SimulacaoCompra
+    Planejamento
+    ConfirmacaoCotacao
+    PedidoExtrapolado
+    RequisicaoCompra
+    FechamentoCompra
+    EmissaoPagamentos
+    ' <summary>
+    '10.4.0.116 - GP - 64427  
+    'Tarefa Delphi: 61678
+    '</summary>
+    FaturamentoDireto
+End Enum
+
+Public Enum EnTipoAprovacao
+    Contrato = 0
+    PedidoDeCompraMaterial = 1
+    PedidoDeCompraServico = 2
+    Medicao = 3
+    Simulacao = 4
+    Planejamento = 5
+    ConfirmacaoCotacao = 6
+    PedidoExtrapolado = 7
+    RequisicaoCompra = 8
+    FechamentoCompra = 9
+    EmissaoPagamentos = 10
+    ' <summary>
+    '10.4.0.116 - GP - 64427  
+    'Tarefa Delphi: 61678
+    '</summary>
+    FaturamentoDireto = 11
+
+End Enum

@@ -1,0 +1,13 @@
+''' <summary>
+''' Values other than -1 are distinct powers of two and combine with Or. -1 has every bit set.
+''' </summary>
+Public Enum EnumPermissaoUAU
+    SemValorAtribuido = -1
+    SemAcesso = 1
+    Consulta = 2
+    Emissao = 4
+    Inclusao = 8
+    Alteracao = 16
+    Exclusao = 32
+    Autorizacao_Aprovacao = 64
+End Enum

@@ -1,0 +1,10 @@
+''' <summary>
+''' StaTodos takes 4, after the four statuses. StaAberto, as 0, is the default.
+''' </summary>
+Public Enum EnumStatusAcContrato
+    StaAberto = 0
+    StaFechado = 1
+    StaMedido = 2
+    StaNaoMedido = 3
+    StaTodos = 4
+End Enum

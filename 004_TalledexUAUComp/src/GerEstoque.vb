@@ -1,0 +1,370 @@
+Imports System.Text
+Imports Talledex.UAU.DAL
+Imports Talledex.UAU.Repositorio
+
+<ComClass()>
+Partial Public Class GerEstoque
+    Implements IDisposable
+
+    Private disposedValue As Boolean
+
+    Public Function CarregaEstoqueDisponivel(ByVal codigoEmpresaObra As String,
+                                             Optional ByVal codigoInsumos As String = "",
+                                             Optional ByVal codigoCategorias As String = "",
+                                             Optional ByVal codigosLocalizacao As String = "",
+                                             Optional ByVal casaDecQtde As Integer = 0,
+                                             Optional ByVal codigoUnidade As String = "") As FEstoque
+        Dim Resultado As New FEstoque
+        Resultado.LoadDefaultView(QueryCarregaEstoqueDisponivel(codigoEmpresaObra, codigoInsumos, codigoCategorias, codigosLocalizacao, casaDecQtde, codigoUnidade))
+        Return Resultado
+    End Function
+
+
+    ''' <summary>
+    ''' This returns the SQL text without running it; CarregaEstoqueDisponivel executes it.
+    ''' </summary>
+    Public Function QueryCarregaEstoqueDisponivel(ByVal codigoEmpresaObra As String,
+                                                  Optional ByVal codigoInsumos As String = "",
+                                                  Optional ByVal codigoCategorias As String = "",
+                                                  Optional ByVal codigosLocalizacao As String = "",
+                                                  Optional ByVal casaDecQtde As Integer = 0,
+                                                  Optional ByVal codigoUnidade As String = "") As String
+        Dim objeto As New FEstoque
+        Dim sbOutrosFiltros As New Text.StringBuilder
+        With objeto
+            .Query.AddResultColumn(.Empresa_est)
+            .Query.AddResultColumn(.Obra_Est)
+            .Query.AddResultColumn(.Ins_Est)
+            ' InsumosGeral is left-joined, so an item missing there still appears with fixed text
+            ' as its description.
+            .Query.AddResultExpression("COALESCE(InsumosGeral.Descr_ins, 'Insumo InexistEste')", .Descr_Ins.Alias)
+            .Query.AddResultColumn(.UnidProc_Item)
+            .Query.AddResultColumn(.CapAplic_Ins)
+            .Query.AddResultColumn(.Cap_ins)
+            .Query.AddResultColumn(.Categ_ins)
+            .Query.AddResultColumn(.CategMovFin_ins)
+            .Query.AddResultColumn(.AtInat_cmf)
+
+            ' With a location filter, the quantity comes from the per-location stock row instead
+            ' of the total stock quantity.
+            If codigosLocalizacao = "" Then
+                .Query.AddResultExpression("SUM(ROUND(" & .Qtde_Est.Name & ", CasaDecQtde_ProcPar))", .Qtde_Est.Alias)
+            Else
+                .Query.AddResultExpression("SUM(ROUND(" & .QtdeEst_LocEst.Name & ", CasaDecQtde_ProcPar))", .Qtde_Est.Alias)
+            End If
+            ' This is the quantity-weighted average price. For example, 10 at 2.00 plus 30 at 4.00
+            ' gives (20 + 120) / 40 = 3.50, rounded to the process's price decimals.
+            .Query.AddResultExpression("ROUND((SUM((" & .ValPrecoUnit_est.Name & ") *(" & .Qtde_est.Name & ")) / SUM(" & .Qtde_est.Name & ")),CasaDecPreco_ProcPar)", .ValPrecoUnit_est.Alias)
+            .Query.AddResultExpression("ROUND(SUM(" & .ValPrecoUnit_est.Name & " * " & .Qtde_est.Name & "),2)", "Total")
+            .Query.AddResultColumn(.CasaDecQtde_ProcPar)
+            .Query.AddResultColumn(.CasaDecPreco_ProcPar)
+
+            ' The inner join drops stock rows with no process item and supplies the unit used in
+            ' grouping.
+            .Joins.Add(.joins.Itens_Proc, JoinParameter.enumJoinType.Inner)
+            .Joins.Itens_Proc.Empresa_est.JoinColumn = .joins.Itens_Proc.Empresa_item.Name
+            .Joins.Itens_Proc.Obra_Est.JoinColumn = .joins.Itens_Proc.ObraProc_Item.Name
+            .Joins.Itens_Proc.Ins_Est.JoinColumn = .joins.Itens_Proc.CodInsProc_Item.Name
+            .Joins.Itens_Proc.NumProc_Est.JoinColumn = .joins.Itens_Proc.NumProc_Item.Name
+
+            .Joins.Add(.joins.DadosProcParam, JoinParameter.enumJoinType.Left)
+            .Joins.DadosProcParam.Empresa_est.JoinColumn = .joins.DadosProcParam.Empresa_ProcPar.Name
+            .Joins.DadosProcParam.Obra_Est.JoinColumn = .joins.DadosProcParam.Obra_ProcPar.Name
+            .Joins.DadosProcParam.NumProc_Est.JoinColumn = .joins.DadosProcParam.NumProc_ProcPar.Name
+
+            .Joins.Add(.joins.InsumosGeral, JoinParameter.enumJoinType.Left)
+            .Joins.InsumosGeral.Ins_Est.JoinColumn = .joins.InsumosGeral.Cod_ins.Name
+
+            .Joins.Add(.joins.CategoriasDeMovFin, JoinParameter.enumJoinType.Left)
+            .Joins.CategoriasDeMovFin.AddJoinCondition(.Joins.InsumosGeral, .joins.InsumosGeral.CategMovFin_ins, WhereParameter.Operand.Equal).JoinColumn = .joins.CategoriasDeMovFin.Codigo_cmf.Name
+
+            ' Quotes are doubled because the value is embedded in the SQL literal. The inner join
+            ' keeps only stock of the company/site pairs that fn_ListEmpObr expands from the
+            ' comma-separated list.
+            .Joins.Add("SELECT * FROM fn_ListEmpObr('" & Replace(codigoEmpresaObra, "'", "''") & "',',')", .joins.EmpObras, JoinParameter.enumJoinType.Inner, True)
+            .Joins.EmpObras.Empresa_est.JoinColumn = .joins.EmpObras.Empresa.Name
+            .Joins.EmpObras.Obra_Est.JoinColumn = .joins.EmpObras.Obra.Name
+
+            If codigoCategorias <> "" Then
+                .Joins.Add(.joins.CategoriasdeInsumo, JoinParameter.enumJoinType.Left)
+                .Joins.CategoriasdeInsumo.AddJoinCondition(.Joins.InsumosGeral, .joins.InsumosGeral.Categ_ins, WhereParameter.Operand.Equal).JoinColumn = .joins.CategoriasdeInsumo.Codigo_cger.Name
+                ' Quotes are stripped and the list is re-quoted item by item. For example, "A,B"
+                ' becomes 'A','B'.
+                .Query.AddWhereParemeter(, .Categ_ins, Data.SqlDbType.VarChar, WhereParameter.Operand.DifferentLIKE, String.Format("'{0}'", String.Join("','", codigoCategorias.Replace("'", "").Split(","c).ToArray())))
+            End If
+
+            If codigoInsumos <> "" Then
+                .Query.AddWhereParemeter(, .Ins_Est, Data.SqlDbType.VarChar, WhereParameter.Operand.DifferentLIKE, codigoInsumos)
+            End If
+
+            If codigosLocalizacao <> "" Then
+                .joins.Add(.joins.LocalInsEstoque, JoinParameter.enumJoinType.Inner)
+                .Joins.LocalInsEstoque.Empresa_est.JoinColumn = .joins.LocalInsEstoque.Empresa_LocEst.Name
+                .Joins.LocalInsEstoque.NumEst_Est.JoinColumn = .joins.LocalInsEstoque.NumEst_LocEst.Name
+                .Joins.LocalInsEstoque.Ins_Est.JoinColumn = .joins.LocalInsEstoque.CodIns_LocEst.Name
+                ' Location stock is also matched on the process unit, so quantities held under
+                ' another unit are not mixed in.
+                .Joins.LocalInsEstoque.AddJoinCondition(.Joins.Itens_Proc, .joins.Itens_Proc.UnidProc_Item, WhereParameter.Operand.Equal).JoinColumn = .joins.LocalInsEstoque.CodUn_LocEst.Name
+                .Query.AddWhereParemeter(, .joins.LocalInsEstoque.CodLocArm_LocEst, Data.SqlDbType.VarChar, WhereParameter.Operand.DifferentLIKE, codigosLocalizacao)
+            End If
+
+            ' Zero, the default, or a negative value applies no decimal-places filter.
+            If casaDecQtde > 0 Then
+                .Query.AddWhereParemeter(, .CasaDecQtde_ProcPar, Data.SqlDbType.Int, WhereParameter.Operand.Equal, casaDecQtde)
+            End If
+
+            If codigoUnidade <> "" Then
+                .Query.AddWhereParemeter(, .UnidProc_Item, Data.SqlDbType.VarChar, WhereParameter.Operand.DifferentLIKE, codigoUnidade)
+            End If
+
+            ' These are written as literals, not parameters. Only stock-controlled rows (1) with
+            ' status 0 are listed.
+            .Where.ControlaEst_Est.UseParameter = False
+            .Where.ControlaEst_Est.Value = 1
+            .Where.Status_Est.UseParameter = False
+            .Where.Status_Est.Value = 0
+
+            ' This filter starts with AND. It relies on the WHERE clause that the ControlaEst_Est
+            ' and Status_Est conditions always produce. Rows are kept only if a matching
+            ' ItemProcSi row exists whose company, site and month have no VOLTA row.
+            sbOutrosFiltros.AppendLine("      AND EXISTS (
+				   SELECT NULL
+					 FROM ItemProcSi
+					WHERE Empresa_itsi = Empresa_est
+					  AND Obra_itsi = Obra_Est	
+					  AND NumProc_itsi = NumProc_Est
+					  AND InsumoProc_itsi = Ins_Est
+					  AND NOT EXISTS (SELECT NULL 
+										FROM VOLTA 
+									   WHERE Empresa_vo = Empresa_itsi
+				  						 AND Obra_vo = Obra_itsi
+										 AND Mes_vo = PLMes_itsi)
+                  )")
+
+            ' This GROUP BY is raw text appended after the generated SQL. It must list every
+            ' non-aggregated result column, so any column added above must also be added here.
+            sbOutrosFiltros.AppendLine(" GROUP BY [Empresa_Est]
+         ,[obra_est]
+         ,[Ins_Est]
+         ,[UnidProc_Item]
+         ,[CasaDecQtde_ProcPar]
+         ,[CasaDecPreco_ProcPar]
+         ,[Descr_Ins]
+         ,[CapAplic_Ins]
+         ,[Cap_ins]
+         ,[Categ_ins]
+         ,[CategMovFin_ins], [AtInat_cmf] ")
+
+        End With
+        Return objeto.Query.GenerateSQL() & vbCrLf & sbOutrosFiltros.ToString()
+    End Function
+
+    Public Function CarregaEstoqueDisponivelPorProcesso(ByVal codigoEmpresaObra As String, ByVal codigoInsumo As String, ByVal casaDecQtde As Integer, ByVal codigoUnidade As String, Optional ByVal codigosLocalizacao As String = "") As FEstoque
+        Try
+            ' Packs one entry as "item|decimals/unit" for fn_ListForTableThreeFields, with quotes
+            ' removed. For example, "ABC", 2, "M3" becomes "ABC|2/M3". An empty unit leaves a
+            ' trailing "/", which the list method checks for.
+            Return CarregaEstoqueDisponivelPorProcessoEListaDeInsumos(codigoEmpresaObra, Replace(codigoInsumo & "|" & casaDecQtde & "/" & codigoUnidade, "'", ""), codigosLocalizacao)
+        Catch ex As Exception
+            Throw
+        End Try
+    End Function
+
+    ''' <summary>
+    ''' Entries in strItemQtdeCasaDecUnidade are comma-separated, each in the "item|decimals/unit"
+    ''' form built by CarregaEstoqueDisponivelPorProcesso.
+    ''' </summary>
+    Public Function CarregaEstoqueDisponivelPorProcessoEListaDeInsumos(ByVal codigoEmpresaObra As String, ByVal strItemQtdeCasaDecUnidade As String, Optional ByVal codigosLocalizacao As String = "") As FEstoque
+
+        Dim Resultado As New FEstoque
+        Dim query As New Text.StringBuilder
+        query.AppendLine("SELECT CodInsProc_Item, FEstoque.[NumCot_Est],
+                               FEstoque.[NumOC_Est],
+                               FEstoque.[NumProc_Est],
+                               FEstoque.[NumEst_Est],
+                               [CapAplic_Ins],
+                               Itens_Proc.UnidProc_Item,
+                               Desc_cger AS [DescCap],")
+
+        If String.IsNullOrEmpty(codigosLocalizacao) Then
+            query.AppendLine(" SUM(ROUND(FEstoque.Qtde_Est, CasaDecQtde_ProcPar)) AS [Qtde_Est], ")
+        Else
+            query.AppendLine(" SUM(ROUND(FEstoque.QtdeEst_LocEst, CasaDecQtde_ProcPar)) AS [Qtde_Est], ")
+        End If
+
+        query.AppendLine(String.Format("SUM(ROUND(FEstoque.Qtde_Est, CasaDecQtde_ProcPar)) AS [Qtde_Est],
+                               ROUND((SUM((FEstoque.ValPrecoUnit_est) * (FEstoque.Qtde_est)) / SUM(FEstoque.Qtde_est)), CasaDecQtde_ProcPar) AS [ValPrecoUnit_est],
+                               ROUND(SUM(FEstoque.ValPrecoUnit_est * FEstoque.Qtde_est), 2) AS [Total],
+                               MAX(Entrada.DataCad_ent)            AS [DataCad_ent], f.DataCad_ent EntradaMaisAntiga, CasaDecQtde_ProcPar, lie.codlocarm_locest
+                        FROM   FEstoque
+                               INNER JOIN [Itens_Proc]     AS [Itens_Proc]
+                                    ON  [FEstoque].[Empresa_est] = [Itens_Proc].[Empresa_item]
+                                    AND [FEstoque].[Obra_Est] = [Itens_Proc].[ObraProc_Item]
+                                    AND [FEstoque].[Ins_Est] = [Itens_Proc].[CodInsProc_Item]
+                                    AND [FEstoque].[NumProc_Est] = [Itens_Proc].[NumProc_Item]
+                               LEFT JOIN [DadosProcParam]  AS [DadosProcParam]
+                                    ON  [FEstoque].[Empresa_est] = [DadosProcParam].[Empresa_ProcPar]
+                                    AND [FEstoque].[Obra_Est] = [DadosProcParam].[Obra_ProcPar]
+                                    AND [FEstoque].[NumProc_Est] = [DadosProcParam].[NumProc_ProcPar]
+                               LEFT JOIN [InsumosGeral]    AS [InsumosGeral]
+                                    ON  [FEstoque].[Ins_Est] = [InsumosGeral].[Cod_ins]
+                               LEFT JOIN [Entrada]         AS [Entrada]
+                                    ON  [FEstoque].[Empresa_est] = [Entrada].[Empresa_ent]
+                                    AND [FEstoque].[Obra_Est] = [Entrada].[Obra_ent]
+                                    AND [FEstoque].[NumProc_Est] = [Entrada].[NumProc_ent]
+                                    AND [FEstoque].[NumOC_Est] = [Entrada].[NumOC_ent]
+                                    AND [FEstoque].[Ins_Est] = [Entrada].[Ins_ent]
+                               LEFT JOIN [CAP]             AS [CAP]
+                                    ON  [InsumosGeral].[CapAplic_Ins] = [CAP].[Codigo_cger]
+                               INNER JOIN (
+                                        SELECT *
+                                        FROM   fn_ListEmpObr('{0}', ',')
+                                    )                      AS [EmpObras]
+                                    ON  [FEstoque].[Empresa_est] = [EmpObras].[Empresa]
+                                    AND [FEstoque].[Obra_Est] = [EmpObras].[Obra]", Replace(codigoEmpresaObra, "'", "''")))
+
+        query.AppendLine("LEFT JOIN LocalInsEstoque AS lie 
+		                       ON lie.Empresa_LocEst = FEstoque.Empresa_est 
+		                      AND lie.NumEst_LocEst = FEstoque.NumEst_Est
+		                      AND lie.CodIns_LocEst = Festoque.Ins_Est
+		                      AND lie.CodUn_LocEst = Itens_Proc.UnidProc_Item")
+
+        ' When the 'WUtilizarPEPSAplicacaoEstoque' setting is 'Sim', this finds the earliest entry
+        ' date of the same item's stock held under another unit or decimal setting. If the setting
+        ' is off or no such row exists, MIN yields NULL and the date filter below lets every row
+        ' through.
+        query.AppendLine(String.Format("OUTER APPLY (SELECT MIN(e.DataCad_ent) DataCad_ent 
+					                    FROM FEstoque AS f
+                                        INNER JOIN ConfigGerais 
+					                    ON Configuracao_cfg = 'WUtilizarPEPSAplicacaoEstoque'
+					                    AND Valor_cfg = 'Sim'
+					                    INNER JOIN Itens_Proc AS ip
+						                ON  f.[Empresa_est] = ip.[Empresa_item]
+						                AND f.[Obra_Est] = ip.[ObraProc_Item]
+						                AND f.[Ins_Est] = ip.[CodInsProc_Item]
+						                AND f.[NumProc_Est] = ip.[NumProc_Item]
+                                        LEFT JOIN DadosProcParam AS dpp
+										ON  f.[Empresa_est] = [dpp].[Empresa_ProcPar]
+										AND f.[Obra_Est] = [dpp].[Obra_ProcPar]
+										AND f.[NumProc_Est] = [dpp].[NumProc_ProcPar]
+						                LEFT JOIN Entrada AS e
+						                ON  f.[Empresa_est] = e.[Empresa_ent]
+						                AND f.[Obra_Est] = e.[Obra_ent]
+						                AND f.[NumProc_Est] = e.[NumProc_ent]
+						                AND f.[NumOC_Est] = e.[NumOC_ent]
+						                AND f.[Ins_Est] = e.[Ins_ent]
+					                    WHERE f.Empresa_est = Festoque.Empresa_est
+					                    AND f.Obra_Est = Festoque.Obra_Est
+					                    AND f.Ins_Est = Festoque.Ins_Est
+					                    AND f.ControlaEst_Est = Festoque.ControlaEst_Est
+					                    AND f.Status_Est = Festoque.Status_Est
+					                    --AND f.NumProc_Est <> Festoque.NumProc_Est
+					                    AND (ip.UnidProc_Item <> Itens_Proc.UnidProc_Item OR dpp.CasaDecQtde_ProcPar <> DadosProcParam.CasaDecQtde_ProcPar)
+		                                --GROUP BY e.DataCad_ent
+		                        ) f  
+								INNER JOIN fn_ListForTableThreeFields('{0}', ',') AS lista
+								ON festoque.ins_est = lista.Campo1", Replace(strItemQtdeCasaDecUnidade, "'", "''")))
+
+        ' The string must not be empty, because Substring reads its last character. A trailing "/"
+        ' means no unit was given, and then rows are matched on item code alone. Only the final
+        ' character is checked, so for a list this looks at the last entry only.
+        If Not strItemQtdeCasaDecUnidade.Substring(strItemQtdeCasaDecUnidade.Length - 1, 1) = "/" Then
+            query.AppendLine(" 
+								                        AND casadecqtde_procpar = lista.Campo2
+								                        AND unidproc_item = lista.Campo3 ")
+        End If
+
+        ' Entry dates later than the oldest entry found by the OUTER APPLY are dropped, so stock
+        ' is offered oldest first. When Entrada has no match, DataCad_ent is NULL and the
+        ' comparison excludes the row unless f.DataCad_ent is also NULL.
+        query.AppendLine(" WHERE [FEstoque].[ControlaEst_Est] = 1
+                               AND [FEstoque].[Status_Est] = 0
+                               AND EXISTS (
+                                       SELECT NULL
+                                       FROM   ItemProcSi
+                                       WHERE  Empresa_itsi         = FEstoque.Empresa_est
+                                              AND Obra_itsi        = FEstoque.Obra_Est
+                                              AND NumProc_itsi     = FEstoque.NumProc_Est
+                                              AND InsumoProc_itsi = FEstoque.Ins_Est
+                                              AND NOT EXISTS (
+                                                      SELECT NULL
+                                                      FROM   VOLTA
+                                                      WHERE  Empresa_vo = Empresa_itsi
+                                                             AND Obra_vo = Obra_itsi
+                                                             AND Mes_vo = PLMes_itsi
+                                                  )
+                               )
+	                        AND (Entrada.DataCad_ent <= f.DataCad_ent OR f.DataCad_ent IS NULL)")
+
+        ' Rows whose location row is missing fail this test, which turns the LEFT JOIN above into
+        ' a filter.
+        If Not String.IsNullOrEmpty(codigosLocalizacao) Then
+            query.AppendLine(String.Format(" AND CodLocArm_LocEst IN ('{0}') ", Replace(codigosLocalizacao, "'", "''")))
+        End If
+
+
+        ' f.DataCad_ent and the location code are selected without aggregation, so they must stay
+        ' in the grouping.
+        query.AppendLine(" GROUP BY CodInsProc_Item, [Desc_cger], [CapAplic_Ins], Itens_Proc.UnidProc_Item, FEstoque.[NumEst_est], FEstoque.[NumProc_est], 
+                                  FEstoque.[NumCot_est], FEstoque.[NumOC_est], [CasaDecQtde_ProcPar], f.DataCad_ent, CasaDecQtde_ProcPar, lie.codlocarm_locest ")
+
+
+        Resultado.LoadDefaultView(query.ToString)
+
+        Return Resultado
+
+    End Function
+
+    ''' <summary>
+    ''' Returns each distinct unit in which the item has status-0 stock across the listed companies
+    ''' and sites.
+    ''' </summary>
+    Public Function ConsultarUnidadesEmEstoquePorInsumo(ByVal codigoEmpresaObra As String, ByVal codigoInsumo As String) As Unidade
+        Dim resultado As New Unidade
+        Dim query As New Text.StringBuilder
+        Try
+            With resultado
+                .Query.Distinct = True
+                .Query.AddResultColumn(.Joins.Itens_Proc.UnidProc_Item.Name)
+                .Query.AddResultColumn(.Descricao_Un)
+
+                .Joins.Add(.Joins.Itens_Proc, JoinParameter.enumJoinType.Inner)
+                .Joins.Itens_Proc.Cod_Un.JoinColumn = .Joins.Itens_Proc.UnidProc_Item.Name
+
+                .Joins.Add(.Joins.FEstoque, JoinParameter.enumJoinType.Inner)
+                .Joins.FEstoque.AddJoinCondition(.Joins.Itens_Proc, .Joins.Itens_Proc.Empresa_item, WhereParameter.Operand.Equal).JoinColumn = .Joins.FEstoque.Empresa_est.Name
+                .Joins.FEstoque.AddJoinCondition(.Joins.Itens_Proc, .Joins.Itens_Proc.ObraProc_Item, WhereParameter.Operand.Equal).JoinColumn = .Joins.FEstoque.Obra_est.Name
+                .Joins.FEstoque.AddJoinCondition(.Joins.Itens_Proc, .Joins.Itens_Proc.NumProc_Item, WhereParameter.Operand.Equal).JoinColumn = .Joins.FEstoque.NumProc_est.Name
+                .Joins.FEstoque.AddJoinCondition(.Joins.Itens_Proc, .Joins.Itens_Proc.CodInsProc_Item, WhereParameter.Operand.Equal).JoinColumn = .Joins.FEstoque.Ins_est.Name
+
+                ' This text starts with INNER JOIN and carries its own WHERE, so it must follow
+                ' the generated SQL. Nothing in this method adds a Where condition to the query.
+                ' Unlike the stock listing, ControlaEst_Est is not filtered here.
+                query.AppendLine(" INNER JOIN ( SELECT * FROM fn_ListEmpObr('" & Replace(codigoEmpresaObra, "'", "''") & "' , ',')) AS  EmpObras 
+          ON " & .Joins.FEstoque.Empresa_est.Name & " =  Empresa   
+          AND " & .Joins.FEstoque.Obra_Est.Name & " = Obra
+  WHERE Status_Est = 0 
+    AND " & .Joins.FEstoque.Ins_Est.Name & " = '" & Replace(codigoInsumo, "'", "''") & "'
+    AND EXISTS (
+				   SELECT NULL
+					 FROM ItemProcSi
+					WHERE Empresa_itsi = Empresa_est
+					  AND Obra_itsi = Obra_Est	
+					  AND NumProc_itsi = NumProc_Est
+					  AND InsumoProc_itsi = Ins_Est
+					  AND NOT EXISTS (SELECT NULL 
+										FROM VOLTA 
+									   WHERE Empresa_vo = Empresa_itsi
+				  						 AND Obra_vo = Obra_itsi
+										 AND Mes_vo = PLMes_itsi)
+                  )")
+
+                .LoadDefaultView(.Query.GenerateSQL & vbCrLf & query.ToString)
+            End With
+            Return resultado
+        Catch ex As Exception
+
+            Throw
+        End Try
+    End Function
+End Class

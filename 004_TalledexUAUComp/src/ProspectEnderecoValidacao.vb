@@ -1,0 +1,44 @@
+''' <summary>
+''' Field rules for the ProspectEndereco record. Every built-in field allows empty.
+''' </summary>
+Public Class ProspectEnderecoValidacao : Inherits EstruturaEntidade : Implements IEstruturaValidacao
+
+    Public ReadOnly Property EstruturaValidacaoEntidade As List(Of PropriedadeEntidade) Implements IEstruturaValidacao.EstruturaValidacaoEntidade
+        Get
+            Try
+
+                ' Same entries and names as PesEnderecoValidacao except CodEmp_pend, so a change
+                ' to a shared field belongs in both lists. A new list is built on every read.
+                Return New List(Of PropriedadeEntidade) From {
+                    New PropriedadeEntidade("Endereco_pend", "Descrição do endereço", "varchar", "100", "", "", True),
+                    New PropriedadeEntidade("Bairro_pend", "Descrição do bairro", "varchar", "100", "", "", True),
+                    New PropriedadeEntidade("Cidade_pend", "Descrição da cidade", "varchar", "50", "", "", True),
+                    New PropriedadeEntidade("UF_pend", "Descrição da Unidade da Federação", "varchar", "5", "", "", True),
+                    New PropriedadeEntidade("CEP_pend", "Código de Endereçamento Postal", "varchar", "8", "", "", True),
+                    New PropriedadeEntidade("NumEnd_pend", "Numero do endereço", "varchar", "20", "", "", True),
+                    New PropriedadeEntidade("ComplEndereco_pend", "Complemento do endereço", "varchar", "80", "", "", True),
+                    New PropriedadeEntidade("ReferEnd_pend", "Referencia do endereço", "varchar", "80", "", "", True),
+                    New PropriedadeEntidade("NumCid_pend", " Código da cidade", "int", "", "10", "0", True),
+                    New PropriedadeEntidade("NumBrr_pend", "Número do bairro", "int", "", "10", "0", True),
+                    New PropriedadeEntidade("NumLogr_pend", "Número do logradouro", "int", "", "10", "0", True)
+                }
+
+            Catch ex As Exception
+                Throw
+            End Try
+        End Get
+    End Property
+
+    Public ReadOnly Property EstruturaValidacaoCustomizada(codigoProcesso As Short) As List(Of PropriedadeEntidade)
+        Get
+            Try
+                ' Custom fields are looked up under ProspectEndereco, even though the built-in
+                ' names carry the same _pend suffix as PesEndereco.
+                Return BuscarListaDeCamposCustomizado("ProspectEndereco", codigoProcesso)
+            Catch ex As Exception
+                Throw
+            End Try
+        End Get
+    End Property
+
+End Class

@@ -1,0 +1,28 @@
+Imports Talledex.UAU.Repositorio
+
+
+Public Class ValidarEvento935
+    Implements IValidacaoProvDesc
+
+    Public Function ExecutarValidacao(info As ProvDescInfo) As ResultadoExecucao Implements IValidacaoProvDesc.ExecutarValidacao
+
+        Try
+            Dim resExec As New ResultadoExecucao()
+            ' Starts as passed, so ProvDesc 935 with a VerbaInss_PD of 0 returns success with
+            ' no messages.
+            resExec.Sucesso = True
+
+            ' Any nonzero value, negative included, fails the check.
+            If info.VerbaInss_PD <> 0 Then
+                resExec.Sucesso = False
+                resExec.AddMensagem("O parâmetro 'Tipo do evento' INSS para o ProvDesc 935 sempre deve estar marcado.")
+            End If
+
+            Return resExec
+
+        Catch ex As Exception
+            Throw
+        End Try
+
+    End Function
+End Class

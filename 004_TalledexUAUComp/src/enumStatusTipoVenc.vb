@@ -1,0 +1,5 @@
+Public Enum enumStatusTipoVenc
+    Ativo
+    Inativo
+    Todos
+End Enum

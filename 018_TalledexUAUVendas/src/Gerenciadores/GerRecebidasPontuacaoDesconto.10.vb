@@ -1,0 +1,6 @@
+Namespace Gerenciadores
+    Partial Public Class GerRecebidasPontuacaoDesconto
+        Implements IDisposable
+
+    End Class
+End Namespace

@@ -1,0 +1,14 @@
+namespace Talledex.UAU.DocumentosDigitais.AssineOnline.Modelos
+{
+    using System.Runtime.Serialization;
+
+    /// <summary>
+    /// Body sent to change a workflow's status to start it; a status of 0 would be omitted.
+    /// </summary>
+    [DataContract]
+    public class WorkFlowInicialize
+    {
+        [DataMember(Name = "status", EmitDefaultValue = false)]
+        public int status { get; set; }
+    }
+}

@@ -1,0 +1,15 @@
+using Talledex.UAU.Repositorio;
+using UAUADODB;
+using Talledex.UAU.Repositorio.Gerenciadoras;
+
+namespace Talledex.UAU.Seguranca.Interfaces.Gerenciadoras
+{
+    /// <summary>
+    /// Tells whether the connected database is a test one. The log uses the negation of this as its
+    /// production flag.
+    /// </summary>
+    public interface IGerRegistro
+    {
+        bool VerificarTipoBancoTeste();        
+    }
+}

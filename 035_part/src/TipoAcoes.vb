@@ -1,0 +1,5 @@
+Public Enum TipoAcoes
+    RegistrarDll
+    CopiarModulo
+    CopiarDLl
+End Enum

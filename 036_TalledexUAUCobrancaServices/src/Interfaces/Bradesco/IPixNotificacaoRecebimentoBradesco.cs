@@ -1,0 +1,45 @@
+using System;
+
+namespace Talledex.UAU.Cobranca.Services.Interfaces.Bradesco
+{
+    /// <summary>
+    /// Interface do campo do objeto Json da consulta do webhook.
+    /// </summary>
+    public interface IPixNotificacaoRecebimentoBradesco
+    {
+        /// <summary>
+        /// Codigo da instituição beneficiária.
+        /// </summary>
+        string entToEndId { get; set; }
+
+        /// <summary>
+        ///  Código de barras do Pix.
+        /// </summary>
+        string txtId { get; set; }
+
+        /// <summary>
+        /// Valor da transação Pix.
+        /// </summary>
+        string valor { get; set; }
+
+        /// <summary>
+        /// Data de confirmação da transação Pix.
+        /// </summary>
+        DateTime horario { get; set; }
+
+        /// <summary>
+        /// Informações adicionais do pagador.
+        /// </summary>
+        string infoPagador { get; set; }
+
+        /// <summary>
+        /// Objeto do pagador.
+        /// </summary>
+        IPixNotificacaoPagadorBradesco pagador { get; set; }
+
+        /// <summary>
+        /// Objeto da devolução.
+        /// </summary>
+        PixNotificacaoDevolucaoBradesco devolucoes { get; set; }
+    }
+}

@@ -1,0 +1,25 @@
+using System;
+
+namespace Talledex.UAU.Cobranca.Services.Interfaces.Sicoob
+{
+    /// <summary>
+    /// Interface do campo do objeto Json da consulta do webhook.
+    /// </summary>
+    public interface IPixNotificacaoPagadorSicoob : IDisposable
+    {
+        /// <summary>
+        /// Cpf do pagador em Json.
+        /// </summary>
+        string cpf { get; set; }
+
+        /// <summary>
+        /// Cnpj do pagador em Json.
+        /// </summary>
+        string cnpj { get; set; }
+
+        /// <summary>
+        /// Nome do pagador em Json.
+        /// </summary>
+        string nome { get; set; }
+    }
+}

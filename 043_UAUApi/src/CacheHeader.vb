@@ -1,0 +1,14 @@
+Imports System.Net.Http.Headers
+Imports System.Web.Http.Filters
+Public Class CacheHeader
+    Inherits ActionFilterAttribute
+
+    Public Overrides Sub OnActionExecuted(actionExecutedContext As HttpActionExecutedContext)
+        actionExecutedContext.Response.Headers.CacheControl = New CacheControlHeaderValue() With
+        {
+            .MaxAge = TimeSpan.FromSeconds(60),
+            .MustRevalidate = True,
+            .[Public] = True
+        }
+    End Sub
+End Class

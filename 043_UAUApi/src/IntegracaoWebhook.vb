@@ -1,0 +1,6 @@
+Imports System.Web.Http.Filters
+
+Public Class IntegracaoWebhook
+    Inherits ActionFilterAttribute
+
+End Class

@@ -1,0 +1,50 @@
+using Talledex.UAU.Anexos.Services.Factory;
+
+namespace Talledex.UAU.Anexos.Services.Gerenciadores.Categoria
+{
+    /// <summary>
+    /// Category code under "CodGer". One key is shared by all three lookups.
+    /// </summary>
+    public class PessoaAnexos : BaseAnexos
+    {
+        public override string GeralConstante
+        {
+            get { return "CodGer"; }
+        }
+        public override string GeralChave
+        {
+            // Prefix 3 then the code, e.g. code 5 gives "3-5". Under the same constant, this
+            // prefix keeps it apart from the other categories.
+            get { return 3 + "-" + GetValorColuna("Codigo"); }
+        }
+        public override string ArquivoConstante
+        {
+            get { return GeralConstante; }
+        }
+        public override string ArquivoChave
+        {
+            get { return GeralChave; }
+        }
+        public override string OcorreciaConstante
+        {
+            get { return GeralConstante; }
+        }
+        public override string OcorreciaChave
+        {
+            get { return GeralChave; }
+        }
+        public override string OcorreciaObra
+        {
+            get { return string.Empty; }
+        }
+        public override string ChaveEmpresa
+        {
+            get { return GetValorColuna("EmpresaChave"); }
+        }
+
+        public override string[] NomesColunasDados
+        {
+            get { return new[] { "Codigo", "EmpresaChave" }; }
+        }
+    }
+}

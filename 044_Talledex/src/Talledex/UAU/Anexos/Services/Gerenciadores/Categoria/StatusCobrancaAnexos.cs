@@ -1,0 +1,50 @@
+using Talledex.UAU.Anexos.Services.Factory;
+
+namespace Talledex.UAU.Anexos.Services.Gerenciadores.Categoria
+{
+    /// <summary>
+    /// Category code under "CodGer". One key is shared by all three lookups.
+    /// </summary>
+    public class StatusCobrancaAnexos : BaseAnexos
+    {
+        public override string GeralConstante
+        {
+            get { return "CodGer"; }
+        }
+        public override string GeralChave
+        {
+            // Prefix 14 then the code, e.g. code 5 gives "14-5". The prefix keeps this category
+            // apart from the others.
+            get { return 14 + "-" + GetValorColuna("Codigo"); }
+        }
+        public override string ArquivoConstante
+        {
+            get { return GeralConstante; }
+        }
+        public override string ArquivoChave
+        {
+            get { return GeralChave; }
+        }
+        public override string OcorreciaConstante
+        {
+            get { return GeralConstante; }
+        }
+        public override string OcorreciaChave
+        {
+            get { return GeralChave; }
+        }
+        public override string OcorreciaObra
+        {
+            get { return string.Empty; }
+        }
+        public override string ChaveEmpresa
+        {
+            get { return GetValorColuna("EmpresaChave"); }
+        }
+
+        public override string[] NomesColunasDados
+        {
+            get { return new[] { "Codigo", "EmpresaChave" }; }
+        }
+    }
+}

@@ -1,0 +1,10 @@
+Imports Microsoft.VisualBasic
+Imports System
+Imports System.Runtime.Serialization
+
+<DataContract()>
+Public Enum TipoAcaoNoficada
+    <EnumMember()> ErroOcorrido
+    <EnumMember()> AcaoExecutada
+
+End Enum

@@ -1,0 +1,18 @@
+Imports FluentValidation.Attributes
+
+Namespace MelteTia.Models.Composicoes
+    ''' <summary>
+    ''' Rules for descricao come from ComposicaoRequestValidation.
+    ''' </summary>
+    <Validator(GetType(ComposicaoRequestValidation))>
+    Public Class ComposicaoRequest
+
+        Public descricao As String
+    End Class
+
+    <Validator(GetType(ComposicaoComFiltroRequestValidation))>
+    Public Class ComposicaoComFiltroRequest
+
+        Public filtro As String
+    End Class
+End Namespace

@@ -1,0 +1,13 @@
+Imports System.ComponentModel.DataAnnotations
+
+Namespace MelteTia.Models.Medicao
+
+Public Class VerificarControleEmpAprovDeptoMedicaoRequest
+
+  ''' <summary>
+  ''' Int32 is the same type as the Integer used in other requests.
+  ''' </summary>
+  Public Property empresa As Int32
+
+End Class
+End Namespace

@@ -1,0 +1,3 @@
+Namespace UAUApi.Models.Anexo
+
+End Namespace

@@ -1,0 +1,27 @@
+Namespace UAUApi.Models.Medicao
+    Public Class VerificarSeUltimaMedicaoContratoRequest
+        ''' <summary>
+        ''' empresa accepts only -32768 to 32767, while contrato is Int32; both default to 0 if
+        ''' omitted.
+        ''' </summary>
+        Private _empresa As Int16
+        Public Property empresa() As Int16
+            Get
+                Return _empresa
+            End Get
+            Set(ByVal Value As Int16)
+                _empresa = Value
+            End Set
+        End Property
+
+        Private _contrato As Int32
+        Public Property contrato() As Int32
+            Get
+                Return _contrato
+            End Get
+            Set(ByVal Value As Int32)
+                _contrato = Value
+            End Set
+        End Property
+    End Class
+End Namespace

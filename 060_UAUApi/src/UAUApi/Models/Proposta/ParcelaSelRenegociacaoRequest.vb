@@ -1,0 +1,21 @@
+Imports System.ComponentModel.DataAnnotations
+Imports FluentValidation
+Imports FluentValidation.Attributes
+Imports Newtonsoft.Json
+Imports UAUApi.Models.Proposta.Validation
+
+Namespace UAUApi.Models.Proposta
+<Validator(GetType(ParcelaSelRenegociacaoRequestValidation))>
+Public Class ParcelaSelRenegociacaoRequest
+    ''' <summary>
+    ''' Both Integer fields pass Required even when omitted, binding as 0.
+    ''' </summary>
+    <Required>
+    Public Property NumParc As Integer
+    <Required>
+    Public Property NumParcGer As Integer
+    <Required>
+    Public Property Tipo As String
+
+End Class
+End Namespace

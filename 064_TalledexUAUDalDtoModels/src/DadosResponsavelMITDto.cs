@@ -1,0 +1,56 @@
+using Talledex.UAU.Dal.Interfaces.Dto;
+using System;
+
+namespace Talledex.UAU.Dal.Dto.Models
+{
+    /// <summary>
+    /// Value equality over the data of the person responsible.
+    /// </summary>
+    public class DadosResponsavelMITDto : IEquatable<IDadosResponsavelMITDto>, IDadosResponsavelMITDto
+    {
+        #region PROPRIEDADES
+        public int Cod_pes { get; set; }
+        public string Cpf_pes { get; set; }
+        public string Nome_pes { get; set; }
+        public string Email_pes { get; set; }
+        public string Ddd_tel { get; set; }
+        public string Fone_tel { get; set; }
+        public string Registro_doc { get; set; }
+        public string Uf_doc { get; set; }
+        #endregion
+
+        #region MÉTODOS
+        /// <summary>
+        /// The &amp; operator evaluates all eight comparisons, with no short circuit.
+        /// </summary>
+        public bool Equals(IDadosResponsavelMITDto other)
+        {
+            return (
+            Cod_pes == other.Cod_pes &
+            Cpf_pes == other.Cpf_pes &
+            Nome_pes == other.Nome_pes &
+            Email_pes == other.Email_pes &
+            Ddd_tel == other.Ddd_tel &
+            Fone_tel == other.Fone_tel &
+            Registro_doc == other.Registro_doc &
+            Uf_doc == other.Uf_doc);
+        }
+
+        /// <summary>
+        /// XOR of the property hashes, so any property change changes the hash.
+        /// </summary>
+        public override int GetHashCode()
+        {
+            return
+            Cod_pes.GetHashCode() ^
+            Cpf_pes.GetHashCode() ^
+            Nome_pes.GetHashCode() ^
+            Email_pes.GetHashCode() ^
+            Ddd_tel.GetHashCode() ^
+            Fone_tel.GetHashCode() ^
+            Registro_doc.GetHashCode() ^
+            Uf_doc.GetHashCode();
+        }
+        #endregion
+    }
+}

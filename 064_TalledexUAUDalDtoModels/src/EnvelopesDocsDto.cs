@@ -1,0 +1,20 @@
+using Dapper;
+using Talledex.UAU.Dal.Interfaces;
+using Talledex.UAU.Dal.Interfaces.Dto;
+using Talledex.UAU.Dal.Dapper.Attributes;
+using Talledex.UAU.Dal.Interfaces.Entity;
+
+namespace Talledex.UAU.Dal.Dto.Models
+{
+  public class EnvelopesDocsDto : IEnvelopesDocsDto, IEnvelopesDocs
+  {
+    /// <summary>
+    /// Returns this same instance rather than a copy, so changes made through the result also
+    /// change this object.
+    /// </summary>
+    public IEnvelopesDocs GetDocsInfo()
+    {
+      return this;
+    }
+  }
+}

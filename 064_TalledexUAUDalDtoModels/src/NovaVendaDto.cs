@@ -1,0 +1,18 @@
+using Talledex.UAU.Dal.Interfaces.Dto;
+using System;
+using Talledex.UAU.Dal.Interfaces;
+using Talledex.UAU.Helpers.Estruturas;
+
+namespace Talledex.UAU.Dal.Dto.Models
+{
+    /// <summary>
+    /// No state of its own. GetType forwards to object.GetType.
+    /// </summary>
+    public class NovaVendaDto : INovaVendaDto, IDataBase
+    {
+        public Type GetType()
+        {
+            return base.GetType();
+        }
+    }
+}

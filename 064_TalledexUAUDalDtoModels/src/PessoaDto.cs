@@ -1,0 +1,13 @@
+using Dapper;
+using Talledex.UAU.Dal.Interfaces;
+using Talledex.UAU.Dal.Interfaces.Dto;
+namespace Talledex.UAU.Dal.Dto.Models
+{
+  /// <summary>
+  /// Its only contract is IPessoaDto, so callers should depend on that interface.
+  /// </summary>
+  public class PessoaDto :IPessoaDto
+  {
+
+  }
+}

@@ -1,0 +1,10 @@
+Namespace EFDREINF.Enumeradores
+    ''' <summary>
+    ''' Numbering starts at 1, so the zero default matches no group.
+    ''' </summary>
+    Public Enum EnGrupoEvento
+        Tabela = 1
+        NaoPeriodicos = 2
+        Periodicos = 3
+    End Enum
+End Namespace

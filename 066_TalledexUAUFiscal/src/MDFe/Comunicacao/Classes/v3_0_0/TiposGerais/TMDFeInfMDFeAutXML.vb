@@ -1,0 +1,86 @@
+Imports System.Xml.Serialization
+
+
+Namespace MDFe.Comunicacao.Classes.v3_0_0.TiposGerais
+''' <summary>
+''' One reader authorized to access the XML, identified by either a CNPJ or a CPF held in Item.
+''' </summary>
+<System.Serializable(),  _
+System.CodeDom.Compiler.GeneratedCodeAttribute("xsd", "4.7.2558.0"),  _
+System.Diagnostics.DebuggerStepThroughAttribute(),  _
+System.ComponentModel.DesignerCategoryAttribute("code"),  _
+System.Xml.Serialization.XmlTypeAttribute(AnonymousType:=true, Namespace:="http://www.portalfiscal.inf.br/mdfe")>  _
+Public Class TMDFeInfMDFeAutXML
+    
+    Private _Item As String
+    
+    Private _ItemSpecified As Boolean
+    
+    ''' <summary>
+    ''' Selects whether Item is written as CNPJ or CPF, so it must agree with the kind of number
+    ''' stored in Item. Deserialization sets it from the element read.
+    ''' </summary>
+    Private _ItemElementName As Enumeradores.ItemChoiceType2
+    
+    Private _ItemElementNameSpecified As Boolean
+    
+    ''' <summary>
+    ''' Flags start False, so the identifier is not written until ItemSpecified is True.
+    ''' </summary>
+    Public Sub New()
+        Me.ItemSpecified = False
+        Me.ItemElementNameSpecified = False
+    End Sub
+    
+    Public Sub New(ByVal specified As Boolean)
+        Me.ItemSpecified = specified
+        Me.ItemElementNameSpecified = specified
+    End Sub
+    
+    '''<remarks/>
+    <System.Xml.Serialization.XmlElementAttribute("CNPJ", GetType(String)),  _
+     System.Xml.Serialization.XmlElementAttribute("CPF", GetType(String)),  _
+     System.Xml.Serialization.XmlChoiceIdentifierAttribute("ItemElementName")>  _
+    Public Property Item() As String
+        Get
+            Return Me._Item
+        End Get
+        Set
+            Me._Item = value
+        End Set
+    End Property
+    
+    '''<remarks/>
+    <System.Xml.Serialization.XmlIgnoreAttribute()>  _
+    Public Property ItemSpecified() As Boolean
+        Get
+            Return Me._ItemSpecified
+        End Get
+        Set
+            Me._ItemSpecified = value
+        End Set
+    End Property
+    
+    '''<remarks/>
+    <System.Xml.Serialization.XmlIgnoreAttribute()>  _
+    Public Property ItemElementName() As Enumeradores.ItemChoiceType2
+        Get
+            Return Me._ItemElementName
+        End Get
+        Set
+            Me._ItemElementName = value
+        End Set
+    End Property
+    
+    '''<remarks/>
+    <System.Xml.Serialization.XmlIgnoreAttribute()>  _
+    Public Property ItemElementNameSpecified() As Boolean
+        Get
+            Return Me._ItemElementNameSpecified
+        End Get
+        Set
+            Me._ItemElementNameSpecified = value
+        End Set
+    End Property
+End Class
+End Namespace

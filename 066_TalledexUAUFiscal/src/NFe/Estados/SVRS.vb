@@ -1,0 +1,133 @@
+Imports Talledex.UAU.Fiscal.NFe.Classes.Serializar
+Imports Talledex.UAU.Fiscal.NFe.Estrutura
+Imports Talledex.UAU.Fiscal.Utilitarios
+
+Namespace NFe.Estados
+    <Runtime.InteropServices.ComVisible(False)> _
+    Public Class SVRS
+        Inherits BaseNfe
+
+        Public Sub New(ModoHomologacao As Boolean, UF As TCodUfIBGE)
+            MyBase.New(ModoHomologacao, UF)
+            UFEstado = UF
+        End Sub
+        Private UFEstado As TCodUfIBGE
+
+#Region "Metodos Url"
+
+        ''' <summary>
+        ''' Retorna a URL da se fazenda mediante ao ambiente de Homologacao para cada servico específico
+        ''' </summary>
+        ''' <param name="Servico">Serviço</param>
+        ''' <returns>URL do WebService</returns>
+        Public Overrides Function UrlHomologacao(ByVal Servico As ServicosNFe) As String
+
+            ' There is no Try here. An unmapped service simply falls to Case Else.
+            Select Case Servico
+                Case ServicosNFe.EnviarLote
+                    'URL: https://nfe-homologacao.svrs.rs.gov.br/ws/NfeAutorizacao/NFeAutorizacao4.asmx
+                    Return "https://nfe-homologacao.svrs.rs.gov.br/ws/NfeAutorizacao/NFeAutorizacao4.asmx"
+                Case ServicosNFe.ConsultarReciboLote
+                    'URL: https://nfe-homologacao.svrs.rs.gov.br/ws/NfeRetAutorizacao/NFeRetAutorizacao4.asmx
+                    Return "https://nfe-homologacao.svrs.rs.gov.br/ws/NfeRetAutorizacao/NFeRetAutorizacao4.asmx"
+                ' Cancellation and CC-e share the event reception address.
+                Case ServicosNFe.CancelarNFe
+                    'URL: https://nfe-homologacao.svrs.rs.gov.br/ws/recepcaoevento/recepcaoevento4.asmx
+                    Return "https://nfe-homologacao.svrs.rs.gov.br/ws/recepcaoevento/recepcaoevento4.asmx"
+                Case ServicosNFe.ConsultarNFe
+                    'URL: https://nfe-homologacao.svrs.rs.gov.br/ws/NfeConsulta/NfeConsulta4.asmx
+                    Return "https://nfe-homologacao.svrs.rs.gov.br/ws/NfeConsulta/NfeConsulta4.asmx"
+                ' Same address as CancelarNFe. Change both together.
+                Case ServicosNFe.EnviarCartaCorrecao
+                    'URL: https://nfe-homologacao.svrs.rs.gov.br/ws/recepcaoevento/recepcaoevento4.asmx
+                    Return "https://nfe-homologacao.svrs.rs.gov.br/ws/recepcaoevento/recepcaoevento4.asmx"
+                ' An unmapped service returns an empty string, meaning there is no test address.
+                Case Else
+                    Return ""
+            End Select
+
+        End Function
+
+        ''' <summary>
+        ''' Retorna a URL da se fazenda mediante ao ambiente de Producao para cada servico específico
+        ''' </summary>
+        ''' <param name="Servico">Serviço</param>
+        ''' <returns>URL do WebService</returns>
+        Public Overrides Function UrlProducao(ByVal Servico As ServicosNFe) As String
+
+            ' The production list mirrors the test list with a different host. Keep them in step.
+            Select Case Servico
+                Case ServicosNFe.EnviarLote
+                    'URL: https://nfe.svrs.rs.gov.br/ws/NfeAutorizacao/NFeAutorizacao4.asmx
+                    Return "https://nfe.svrs.rs.gov.br/ws/NfeAutorizacao/NFeAutorizacao4.asmx"
+                Case ServicosNFe.ConsultarReciboLote
+                    'URL: https://nfe.svrs.rs.gov.br/ws/NfeRetAutorizacao/NFeRetAutorizacao4.asmx
+                    Return "https://nfe.svrs.rs.gov.br/ws/NfeRetAutorizacao/NFeRetAutorizacao4.asmx"
+                ' The event reception address is shared with CC-e below.
+                Case ServicosNFe.CancelarNFe
+                    'URL: https://nfe.svrs.rs.gov.br/ws/recepcaoevento/recepcaoevento4.asmx
+                    Return "https://nfe.svrs.rs.gov.br/ws/recepcaoevento/recepcaoevento4.asmx"
+                Case ServicosNFe.ConsultarNFe
+                    'URL: https://nfe.svrs.rs.gov.br/ws/NfeConsulta/NfeConsulta4.asmx
+                    Return "https://nfe.svrs.rs.gov.br/ws/NfeConsulta/NfeConsulta4.asmx"
+                Case ServicosNFe.EnviarCartaCorrecao
+                    'URL: https://nfe.svrs.rs.gov.br/ws/recepcaoevento/recepcaoevento4.asmx
+                    Return "https://nfe.svrs.rs.gov.br/ws/recepcaoevento/recepcaoevento4.asmx"
+                ' An unmapped service returns an empty string for production as well.
+                Case Else
+                    Return ""
+            End Select
+
+        End Function
+
+
+#End Region
+
+#Region "Metodos de servico"
+
+        ''' <summary>
+        ''' Definir informações particulares do Estado.
+        ''' </summary> 
+        ''' <param name="NFe">Objeto NF-e com informações</param>
+        Protected Overrides Sub DefinirInformacoesParticularesDoEstadoParaNFe(ByRef NFe As TNFe)
+
+            ' Versão do web service
+            Try
+                NFe.infNFe.versaoSpecified = True
+                ' The version is overwritten on every note with VersaoServicoLote.
+                NFe.infNFe.versao = VersaoServicoLote
+
+                'Coloco Numeros
+                If NFe.infNFe.emit.IESpecified = True Then
+                    ' A value is normalised only when its Specified flag is set.
+                    NFe.infNFe.emit.IE = NFUtilitarios.SomenteNumeros(NFe.infNFe.emit.IE)
+                End If
+
+                If NFe.infNFe.emit.IESTSpecified = True Then
+                    NFe.infNFe.emit.IEST = NFUtilitarios.SomenteNumeros(NFe.infNFe.emit.IEST)
+                End If
+
+                ' An exception in this block is swallowed and skips the remaining steps, including
+                ' tpAmb.
+                If NFe.infNFe.dest.IESpecified = True Then
+                    NFe.infNFe.dest.IE = NFUtilitarios.SomenteNumeros(NFe.infNFe.dest.IE)
+                End If
+
+                ' tpAmb always follows EmHomologacao, replacing the caller's value.
+                If EmHomologacao = True Then
+                    NFe.infNFe.ide.tpAmbSpecified = True
+                    NFe.infNFe.ide.tpAmb = TAmb.Homologacao_2
+                Else
+                    NFe.infNFe.ide.tpAmbSpecified = True
+                    NFe.infNFe.ide.tpAmb = TAmb.Producao_1
+                End If
+
+            Catch ex As Exception
+
+            End Try
+
+        End Sub
+
+#End Region
+    End Class
+End Namespace

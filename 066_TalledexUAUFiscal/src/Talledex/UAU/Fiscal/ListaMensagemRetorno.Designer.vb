@@ -1,0 +1,185 @@
+Option Strict Off
+Option Explicit On
+
+Imports System
+Imports System.CodeDom.Compiler
+Imports System.Collections.Generic
+Imports System.ComponentModel
+Imports System.IO
+Imports System.Xml
+Imports System.Xml.Serialization
+
+Namespace Talledex.UAU.Fiscal
+    
+    <Serializable(),  _
+     GeneratedCodeAttribute("System.Xml", "4.0.30319.34234"),  _
+     DesignerCategoryAttribute("code"),  _
+     XmlTypeAttribute(AnonymousType:=true, [Namespace]:="http://www.abrasf.org.br/nfse.xsd"),  _
+     XmlRootAttribute([Namespace]:="http://www.abrasf.org.br/nfse.xsd", IsNullable:=false)>  _
+    Partial Public Class ListaMensagemRetorno
+        
+        Private mensagemRetornoField As List(Of tcMensagemRetorno)
+        
+        Private Shared sSerializer As XmlSerializer
+        
+        Public Sub New()
+            MyBase.New
+            Me.mensagemRetornoField = New List(Of tcMensagemRetorno)()
+        End Sub
+        
+        <XmlElementAttribute("MensagemRetorno", Order:=0)>  _
+        Public Property MensagemRetorno() As List(Of tcMensagemRetorno)
+            Get
+                Return Me.mensagemRetornoField
+            End Get
+            Set
+                Me.mensagemRetornoField = value
+            End Set
+        End Property
+        
+        Private Shared ReadOnly Property Serializer() As XmlSerializer
+            Get
+                If (sSerializer Is Nothing) Then
+                    sSerializer = New XmlSerializer(GetType(ListaMensagemRetorno))
+                End If
+                Return sSerializer
+            End Get
+        End Property
+        
+        '''<summary>
+        '''Serializes current ListaMensagemRetorno object into an XML document
+        '''</summary>
+        '''<returns>string XML value</returns>
+        Public Overridable Function Serialize() As String
+            Dim streamReader As StreamReader = Nothing
+            Dim memoryStream As MemoryStream = Nothing
+            Try 
+                memoryStream = New MemoryStream
+                Serializer.Serialize(memoryStream, Me)
+                memoryStream.Seek(0, SeekOrigin.Begin)
+                streamReader = New StreamReader(memoryStream)
+                Return streamReader.ReadToEnd
+            Finally
+                If (Not (streamReader) Is Nothing) Then
+                    streamReader.Dispose
+                End If
+                If (Not (memoryStream) Is Nothing) Then
+                    memoryStream.Dispose
+                End If
+            End Try
+        End Function
+        
+        '''<summary>
+        '''Deserializes workflow markup into an ListaMensagemRetorno object
+        '''</summary>
+        '''<param name="xml">string workflow markup to deserialize</param>
+        '''<param name="obj">Output ListaMensagemRetorno object</param>
+        '''<param name="exception">output Exception value if deserialize failed</param>
+        '''<returns>true if this XmlSerializer can deserialize the object; otherwise, false</returns>
+        Public Shared Function Deserialize(ByVal xml As String, ByRef obj As ListaMensagemRetorno, ByRef exception As Exception) As Boolean
+            exception = Nothing
+            obj = Nothing
+            Try 
+                obj = Deserialize(xml)
+                Return true
+            Catch ex As Exception
+                exception = ex
+                Return false
+            End Try
+        End Function
+        
+        Public Shared Function Deserialize(ByVal xml As String, ByRef obj As ListaMensagemRetorno) As Boolean
+            Dim exception As Exception = Nothing
+            Return Deserialize(xml, obj, exception)
+        End Function
+        
+        Public Shared Function Deserialize(ByVal xml As String) As ListaMensagemRetorno
+            Dim stringReader As StringReader = Nothing
+            Try 
+                stringReader = New StringReader(xml)
+                Return CType(Serializer.Deserialize(XmlReader.Create(stringReader)),ListaMensagemRetorno)
+            Finally
+                If (Not (stringReader) Is Nothing) Then
+                    stringReader.Dispose
+                End If
+            End Try
+        End Function
+        
+        '''<summary>
+        '''Serializes current ListaMensagemRetorno object into file
+        '''</summary>
+        '''<param name="fileName">name of the file where to serialize to</param>
+        '''<param name="exception">output Exception value if failed</param>
+        '''<returns>true if can serialize and save into file; otherwise, false</returns>
+        Public Overridable Function SaveToFile(ByVal fileName As String, ByRef exception As Exception) As Boolean
+            exception = Nothing
+            Try 
+                SaveToFile(fileName)
+                Return true
+            Catch e As Exception
+                exception = e
+                Return false
+            End Try
+        End Function
+        
+        Public Overridable Sub SaveToFile(ByVal fileName As String)
+            Dim streamWriter As StreamWriter = Nothing
+            Try 
+                Dim xmlString As String = Serialize
+                Dim xmlFile As FileInfo = New FileInfo(fileName)
+                streamWriter = xmlFile.CreateText
+                streamWriter.WriteLine(xmlString)
+                streamWriter.Close
+            Finally
+                If (Not (streamWriter) Is Nothing) Then
+                    streamWriter.Dispose
+                End If
+            End Try
+        End Sub
+        
+        '''<summary>
+        '''Deserializes xml markup from file into an ListaMensagemRetorno object
+        '''</summary>
+        '''<param name="fileName">string xml file to load and deserialize</param>
+        '''<param name="obj">Output ListaMensagemRetorno object</param>
+        '''<param name="exception">output Exception value if deserialize failed</param>
+        '''<returns>true if this XmlSerializer can deserialize the object; otherwise, false</returns>
+        Public Shared Function LoadFromFile(ByVal fileName As String, ByRef obj As ListaMensagemRetorno, ByRef exception As Exception) As Boolean
+            exception = Nothing
+            obj = Nothing
+            Try 
+                obj = LoadFromFile(fileName)
+                Return true
+            Catch ex As Exception
+                exception = ex
+                Return false
+            End Try
+        End Function
+        
+        Public Shared Function LoadFromFile(ByVal fileName As String, ByRef obj As ListaMensagemRetorno) As Boolean
+            Dim exception As Exception = Nothing
+            Return LoadFromFile(fileName, obj, exception)
+        End Function
+        
+        Public Shared Function LoadFromFile(ByVal fileName As String) As ListaMensagemRetorno
+            Dim file As FileStream = Nothing
+            Dim sr As StreamReader = Nothing
+            Try 
+                file = New FileStream(fileName, FileMode.Open, FileAccess.Read)
+                sr = New StreamReader(file)
+                Dim xml As String = sr.ReadToEnd
+                sr.Close
+                file.Close
+                Return Deserialize(xml)
+            Finally
+                If (Not (file) Is Nothing) Then 
+                    file.Dispose
+                End If
+                If (Not (sr) Is Nothing) Then
+                    sr.Dispose
+                End If
+            End Try
+        End Function
+    End Class
+    
+End Namespace

@@ -1,0 +1,21 @@
+namespace Talledex.UAU.RegistroRecebiveis.Enumeradores
+{
+	/// <summary>
+	/// Kind of operation, without the outcome; it combines with an entity to give the event codes
+	/// in IdentificadorRegistroRecebiveis.
+	/// </summary>
+	public enum TipoRegistroRecebiveis
+	{
+		Criacao = 1,
+		Atualizacao = 2,
+		Inativacao = 3,
+		FechamentoMes = 4,
+		CessaoDireito = 5,
+		Distrato = 6,
+		RecebimentoTotal = 7,
+		RecebimentoParcial = 8,
+		ParcelasVencidas = 9,
+		AlteracaoParametro = 10,
+		Renegociacao = 11
+	}
+}

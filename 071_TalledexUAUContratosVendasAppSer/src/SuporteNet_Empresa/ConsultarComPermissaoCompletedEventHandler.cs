@@ -1,0 +1,5 @@
+namespace Talledex.UAU.ContratosVendas.AppServices.SuporteNet_Empresa
+{
+    [System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "4.8.9032.0")]
+    public delegate void ConsultarComPermissaoCompletedEventHandler(object sender, ConsultarComPermissaoCompletedEventArgs e);
+}

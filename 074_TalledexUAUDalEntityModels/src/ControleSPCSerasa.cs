@@ -1,0 +1,71 @@
+using Talledex.UAU.Dal.Dapper.Attributes;
+using Talledex.UAU.Dal.Interfaces;
+using Talledex.UAU.Dal.Interfaces.Entity;
+using Talledex.UAU.Helpers.Estruturas;
+using System;
+using System.Runtime.Serialization;
+
+namespace Talledex.UAU.Dal.Entity.Models {
+    /// <summary>
+    /// Maps to table ControleSPCSerasa with Id_cspc as key. Each row ties one installment of a
+    /// sale, identified by Empresa, Obra, NumVen, TipoPar, NumParc and NumParcGer, to a rule
+    /// through IdRegra_cspc.
+    /// </summary>
+    [DataContract]
+    [Table("ControleSPCSerasa")]
+    public class ControleSPCSerasa : IEquatable<IControleSPCSerasa>, IControleSPCSerasa
+    {
+        /// <summary>
+        /// Key column. It is part of the hash, so two rows with the same data but different ids are
+        /// unequal.
+        /// </summary>
+        [Key] public Int32    Id_cspc { get; set; }
+        public Int16  Empresa_cspc { get; set; }
+        public String Obra_cspc { get; set; }
+        public Int32  NumVen_cspc { get; set; }
+        public String TipoPar_cspc { get; set; }
+        public Int32  NumParc_cspc { get; set; }
+        public Int32  NumParcGer_cspc { get; set; }
+        public Decimal ValParc_cspc { get; set; }
+        /// <summary>
+        /// NumInt_cspc and Status_cspc are Byte columns, limited to 0 to 255.
+        /// </summary>
+        public Byte   NumInt_cspc { get; set; }
+        public Byte   Status_cspc { get; set; }
+        public Int32  IdRegra_cspc { get; set; }
+        public String UsrCad_cspc { get; set; }
+        public DateTime DataCad_cspc { get; set; }
+        /// <summary>
+        /// Null is never equal. Otherwise equality is a match of whole-record hashes, and the
+        /// argument must implement IDataBase for the cast.
+        /// </summary>
+        public Boolean Equals(IControleSPCSerasa other)
+        {
+            if (other is null)
+            {
+                return false;
+            }
+
+            return GetHashCode() == ((IDataBase)other).GetHashCode();
+        }
+        /// <summary>
+        /// Lists all thirteen properties. A new column must be added here as well, or it will not
+        /// affect equality.
+        /// </summary>
+        public override Int32 GetHashCode()
+            => HashCode.Start
+              .Hash(Id_cspc)
+              .Hash(Empresa_cspc)
+              .Hash(Obra_cspc)
+              .Hash(NumVen_cspc)
+              .Hash(TipoPar_cspc)
+              .Hash(NumParc_cspc)
+              .Hash(NumParcGer_cspc)
+              .Hash(ValParc_cspc)
+              .Hash(NumInt_cspc)
+              .Hash(Status_cspc)
+              .Hash(IdRegra_cspc)
+              .Hash(UsrCad_cspc)
+              .Hash(DataCad_cspc);
+    }
+}

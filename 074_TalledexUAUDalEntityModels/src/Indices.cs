@@ -1,0 +1,17 @@
+using Talledex.UAU.Dal.Interfaces;
+using Talledex.UAU.Dal.Interfaces.Entity;
+using System;
+
+namespace Talledex.UAU.Dal.Entity.Models
+{
+    /// <summary>
+    /// Has no Table attribute, unlike its sibling entities.
+    /// </summary>
+    public class Indices : IIndices
+    {
+        Type IDataBase.GetType()
+        {
+            return GetType();
+        }
+    }
+}

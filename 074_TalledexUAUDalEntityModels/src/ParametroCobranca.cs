@@ -1,0 +1,158 @@
+using Talledex.UAU.Dal.Dapper.Attributes;
+using Talledex.UAU.Dal.Interfaces.Entity;
+using Talledex.UAU.Helpers.Estruturas;
+using System;
+using System.Runtime.Serialization;
+
+namespace Talledex.UAU.Dal.Entity.Models
+{
+    /// <summary>
+    /// Bank billing parameter for one company, identified by Empresa_pcb plus Num_pcb. No property
+    /// here carries a key attribute.
+    /// </summary>
+    [Table("MapaConfigEmpreendimento")]
+    [DataContract]
+    public class ParametroCobranca : IEquatable<IParametroCobranca>,
+                                     IParametroCobranca
+    {   
+        public int Empresa_pcb { get; set; }
+
+		public int Num_pcb { get; set; }
+
+		/// <summary>
+		/// Declared as a string here, whereas the Anexos field of MapaProjeto is a byte.
+		/// </summary>
+		public string Anexos_pcb { get; set; }
+
+		public string Descr_pcb { get; set; }
+
+		public int NumeroBanco_pcb { get; set; }
+
+		public string ContaBanco_pcb { get; set; }
+
+		/// <summary>
+		/// Active or inactive flag, held as an int.
+		/// </summary>
+		public int AtInat_pcb { get; set; }
+
+		public int BancoCbc_pcb { get; set; }
+
+		public int TipoCobrancaCbc_pcb { get; set; }
+
+		public string CarteiraCbc_pcb { get; set; }
+
+		public string UsrCad_pcb { get; set; }
+
+		/// <summary>
+		/// Non-nullable registration date. When unset it defaults to DateTime.MinValue.
+		/// </summary>
+		public DateTime DataCad_pcb { get; set; }
+
+		public int CobCompartilhada_pcb { get; set; }
+
+		/// <summary>
+		/// Config01_pcb to Config12_pcb are free-text slots whose meaning this class does not
+		/// define. All twelve are hashed.
+		/// </summary>
+		public string Config01_pcb { get; set; }
+
+		public string Config02_pcb { get; set; }
+
+		public string Config03_pcb { get; set; }
+
+		public string Config04_pcb { get; set; }
+
+		public string Config05_pcb { get; set; }
+
+		public string Config06_pcb { get; set; }
+
+		public string Config07_pcb { get; set; }
+
+		public string Config08_pcb { get; set; }
+
+		public int GeraArqAux_pcb { get; set; }
+
+		public int ImprimirBoleto_pcb { get; set; }
+
+		public int NumMensMbl_pcb { get; set; }
+
+		public int NumMensImpMbl_pcb { get; set; }
+
+		public int EmpAlterRemessa_pcb { get; set; }
+
+		public string CedenteRemessa_pcb { get; set; }
+
+		public string Config09_pcb { get; set; }
+
+		public string Config10_pcb { get; set; }
+
+		public string Config11_pcb { get; set; }
+
+		public string Config12_pcb { get; set; }
+
+		public int UsarIntermediarioDigital_pcb { get; set; }
+
+		/// <summary>
+		/// Declared as a string even though its name reads like a flag. Its exact text takes part
+		/// in equality.
+		/// </summary>
+		public string BoletoHibrido_pcb { get; set; }
+
+        public override bool Equals(object obj)
+        {
+            return Equals(obj as IParametroCobranca);
+        }
+
+        /// <summary>
+        /// Records are equal when their hash codes match. The other implementation must hash the
+        /// same 33 fields in the same order.
+        /// </summary>
+        public bool Equals(IParametroCobranca other)
+        {
+            if (other is null)
+                return false;
+
+            return GetHashCode() == other.GetHashCode();
+        }
+
+        public override int GetHashCode()
+        {
+            // Alphabetical order, with Config09 to Config12 placed after Config08 rather than
+            // where they are declared. Keep this order when adding fields.
+            return HashCode.Start
+                .Hash(Anexos_pcb)
+                .Hash(AtInat_pcb)
+                .Hash(BancoCbc_pcb)
+                .Hash(BoletoHibrido_pcb)
+                .Hash(CarteiraCbc_pcb)
+                .Hash(CedenteRemessa_pcb)
+                .Hash(CobCompartilhada_pcb)
+                .Hash(Config01_pcb)
+                .Hash(Config02_pcb)
+                .Hash(Config03_pcb)
+                .Hash(Config04_pcb)
+                .Hash(Config05_pcb)
+                .Hash(Config06_pcb)
+                .Hash(Config07_pcb)
+                .Hash(Config08_pcb)
+                .Hash(Config09_pcb)
+                .Hash(Config10_pcb)
+                .Hash(Config11_pcb)
+                .Hash(Config12_pcb)
+                .Hash(ContaBanco_pcb)
+                .Hash(DataCad_pcb)
+                .Hash(Descr_pcb)
+                .Hash(EmpAlterRemessa_pcb)
+                .Hash(Empresa_pcb)
+                .Hash(GeraArqAux_pcb)
+                .Hash(ImprimirBoleto_pcb)
+                .Hash(NumeroBanco_pcb)
+                .Hash(NumMensImpMbl_pcb)
+                .Hash(NumMensMbl_pcb)
+                .Hash(Num_pcb)
+                .Hash(TipoCobrancaCbc_pcb)
+                .Hash(UsarIntermediarioDigital_pcb)
+                .Hash(UsrCad_pcb);
+        }
+    }
+}

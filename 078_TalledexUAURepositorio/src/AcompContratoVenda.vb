@@ -1,0 +1,10 @@
+Imports Talledex.UAU.DAL
+
+''' <summary>
+''' COM-visible wrapper that inherits all table logic and adds nothing.
+''' </summary>
+<Runtime.InteropServices.ClassInterface(Runtime.InteropServices.ClassInterfaceType.AutoDual)> _
+Public Class AcompContratoVenda
+    Inherits _AcompContratoVenda
+
+End Class

@@ -1,0 +1,10 @@
+Imports Talledex.UAU.DAL
+
+''' <summary>
+''' Exposed to COM as a dual interface; behaviour comes entirely from the base.
+''' </summary>
+<Runtime.InteropServices.ClassInterface(Runtime.InteropServices.ClassInterfaceType.AutoDual)> _
+Public Class AcrescDescProcIntegracao
+    Inherits _AcrescDescProcIntegracao
+
+End Class

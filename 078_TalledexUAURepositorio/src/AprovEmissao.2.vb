@@ -1,0 +1,42 @@
+Imports System.Runtime.InteropServices
+
+''' <summary>
+''' OM 47632 - Camada lógica responsável por gerenciar as movimentações na tabela AprovEmissao
+''' </summary>
+''' <remarks></remarks>
+<ClassInterface(ClassInterfaceType.AutoDual)>
+Public Class AprovEmissao
+ Inherits _AprovEmissao
+ Implements IListable
+
+ '.: Construtor :.
+ Public Sub New()
+ End Sub
+
+#Region "Interfaces Implementadas"
+
+ Public ReadOnly Property QuantidadeRegistros() As Integer Implements IListable.QuantidadeRegistros
+  Get
+   Return MyBase.RowCount
+  End Get
+ End Property
+
+ ''' <summary>
+ ''' This property is Private, but callers still reach it through IListable because Implements binds
+ ''' it to the interface member.
+ ''' </summary>
+ Private ReadOnly Property Registros() As DAL.UAUrecordset Implements IListable.Registros
+  Get
+   Return Me.DefaultView
+  End Get
+ End Property
+
+ ''' <summary>
+ ''' The query text is passed to LoadFromSql unchanged.
+ ''' </summary>
+ Public Sub CarregarConsulta(ByVal query As String) Implements IListable.CarregarConsulta
+  MyBase.LoadFromSql(query)
+ End Sub
+#End Region
+
+End Class

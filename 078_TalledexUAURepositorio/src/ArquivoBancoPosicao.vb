@@ -1,0 +1,8 @@
+Imports System.Runtime.InteropServices
+
+''' <summary>
+''' AutoDual COM class: changing its public members breaks early-bound clients.
+''' </summary>
+<ClassInterface(ClassInterfaceType.AutoDual)>
+Public Class ArquivoBancoPosicao : Inherits _ArquivoBancoPosicao
+ End Class

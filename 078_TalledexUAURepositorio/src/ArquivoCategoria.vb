@@ -1,0 +1,10 @@
+Imports System.Runtime.InteropServices
+
+''' <summary>
+''' AutoDual COM class: changing its public members breaks early-bound clients.
+''' </summary>
+<ClassInterface(ClassInterfaceType.AutoDual)>
+Public Class ArquivoCategoria : Inherits _ArquivoCategoria
+  Public Sub New()
+  End Sub
+End Class

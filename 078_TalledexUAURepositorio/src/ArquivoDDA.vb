@@ -1,0 +1,13 @@
+Imports System.Runtime.InteropServices
+
+''' <summary>
+''' AutoDual COM class: changing its public members breaks early-bound clients.
+''' </summary>
+<ClassInterface(ClassInterfaceType.AutoDual)>
+Public Class ArquivoDDA
+  Inherits _ArquivoDDA
+
+  Public Sub New()
+  End Sub
+
+End Class

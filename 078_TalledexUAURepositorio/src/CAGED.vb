@@ -1,0 +1,9 @@
+Imports System.Runtime.InteropServices
+''' <summary>
+''' AutoDual COM class: changing its public members breaks early-bound clients.
+''' </summary>
+<ClassInterface(ClassInterfaceType.AutoDual)>
+Public Class CAGED : Inherits _CAGED
+  Public Sub New()
+  End Sub
+End Class

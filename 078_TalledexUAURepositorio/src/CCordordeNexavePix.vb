@@ -1,0 +1,9 @@
+Imports System.Runtime.InteropServices
+''' <summary>
+''' Public members form the COM interface; reordering them breaks early-bound clients.
+''' </summary>
+<ClassInterface(ClassInterfaceType.AutoDual)> _
+Public Class CCordordeNexavePix
+    Inherits _CCordordeNexavePix
+
+End Class

@@ -1,0 +1,28 @@
+Imports System.Runtime.InteropServices
+''' <summary>
+''' Public members form the COM interface; reordering them breaks early-bound clients.
+''' </summary>
+<ClassInterface(ClassInterfaceType.AutoDual)> _
+Public Class CampanhaDescontoStatusCobranca
+    Inherits _CampanhaDescontoStatusCobranca
+    Implements Repositorio.IListable
+
+    Public ReadOnly Property QuantidadeRegistros() As Integer Implements IListable.QuantidadeRegistros
+        Get
+            Return RowCount
+        End Get
+    End Property
+
+    ''' <summary>
+    ''' Private, so callers reach these rows only through IListable.
+    ''' </summary>
+    Private ReadOnly Property IListable_Registros() As DAL.UAUrecordset Implements IListable.Registros
+        Get
+            Return DefaultView
+        End Get
+    End Property
+
+    Public Sub CarregarConsulta(ByVal query As String) Implements IListable.CarregarConsulta
+        LoadFromSql(query)
+    End Sub
+End Class

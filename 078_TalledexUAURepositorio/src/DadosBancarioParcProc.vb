@@ -1,0 +1,36 @@
+Imports Microsoft.VisualBasic
+Imports Talledex.UAU.DAL
+Imports System
+
+
+''' <summary>
+''' AutoDual dual COM interface; list screens use this class through IListable.
+''' </summary>
+<System.Runtime.InteropServices.ClassInterface(System.Runtime.InteropServices.ClassInterfaceType.AutoDual)> _
+Public Class DadosBancarioParcProc
+	Inherits _DadosBancarioParcProc
+	Implements Talledex.UAU.DAL.IListable
+	
+	Public Sub CarregarConsulta(ByVal query As String)
+		Me.LoadFromSql(query)
+	End Sub
+	
+	''' <summary>
+	''' This is the row count of the last load.
+	''' </summary>
+	Public ReadOnly Property QuantidadeRegistros() As Integer Implements DAL.IListable.QuantidadeRegistros
+		Get
+			Return MyBase.RowCount
+		End Get
+	End Property
+	
+	''' <summary>
+	''' This is Private, so it is reachable only through an IListable reference.
+	''' </summary>
+	Private ReadOnly Property Registros() As DAL.UAUrecordset Implements DAL.IListable.Registros
+		Get
+			Return Me.DefaultView
+		End Get
+	End Property
+	
+End Class

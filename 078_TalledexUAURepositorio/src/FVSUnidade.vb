@@ -1,0 +1,9 @@
+Imports Talledex.UAU.DAL
+
+''' <summary>
+''' Concrete entity type. All table logic is inherited from _FVSUnidade.
+''' </summary>
+Public Class FVSUnidade
+   Inherits _FVSUnidade
+
+End Class

@@ -1,0 +1,7 @@
+''' <summary>
+''' Thin subclass of the generated base, exposed to COM callers.
+''' </summary>
+<System.Runtime.InteropServices.ClassInterface(System.Runtime.InteropServices.ClassInterfaceType.AutoDual)> _
+Public Class HistoricoDtEntrega
+    Inherits _HistoricoDtEntrega
+End Class

@@ -1,0 +1,8 @@
+''' <summary>
+''' Thin subclass of the generated base, exposed to COM callers.
+''' </summary>
+<System.Runtime.InteropServices.ClassInterface(System.Runtime.InteropServices.ClassInterfaceType.AutoDual)> _
+Public Class HistoricoProcesso
+    Inherits _HistoricoProcesso
+
+End Class

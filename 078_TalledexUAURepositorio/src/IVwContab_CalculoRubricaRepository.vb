@@ -1,0 +1,6 @@
+#Region "using"
+#End Region
+
+Partial Public Interface IVwContab_CalculoRubricaRepository
+
+End Interface

@@ -1,0 +1,1 @@
+Imports Talledex.UAU.DAL

@@ -1,0 +1,4 @@
+Partial Public Class ItensNotaFiscal
+
+
+End Class

@@ -1,0 +1,4 @@
+Partial Public Class ItensNotaFiscalEntServicoXML
+
+
+End Class

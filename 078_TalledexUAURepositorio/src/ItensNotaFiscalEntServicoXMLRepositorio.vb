@@ -1,0 +1,5 @@
+Imports Talledex.UAU.DAL
+Imports System.Math
+
+Partial Public Class ItensNotaFiscalEntServicoXMLRepositorio
+End Class

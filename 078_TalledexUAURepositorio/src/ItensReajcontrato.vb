@@ -1,0 +1,10 @@
+Imports Talledex.UAU.DAL
+Imports System.Runtime.InteropServices
+''' <summary>
+''' Exposed to COM as a dual interface; declares no members of its own.
+''' </summary>
+<ClassInterface(ClassInterfaceType.AutoDual)> _
+        Public Class ItensReajcontrato
+    Inherits _ItensReajcontrato
+
+End Class

@@ -1,0 +1,20 @@
+Imports Talledex.UAU.DAL
+Imports System.Runtime.InteropServices
+
+<ClassInterface(ClassInterfaceType.AutoDual)> _
+    Public Class JustificativaReqCompFatDireto
+    Inherits _JustificativaReqCompFatDireto
+
+
+    ''' <summary>
+    ''' Runs the given SQL as is; the catch rethrows with its original stack.
+    ''' </summary>
+    Public Sub loadDefaultView(ByVal sql As String)
+        Try
+            MyBase.LoadFromSql(sql)
+        Catch ex As System.Exception
+            Throw
+        End Try
+    End Sub
+
+End Class

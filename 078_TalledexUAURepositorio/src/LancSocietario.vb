@@ -1,0 +1,10 @@
+Imports System.Runtime.InteropServices
+
+''' <summary>
+''' Exposed to COM via AutoDual; base member changes alter its interface.
+''' </summary>
+<ClassInterface(ClassInterfaceType.AutoDual)>
+Public Class LancSocietario
+    Inherits _LancSocietario
+
+End Class

@@ -1,0 +1,17 @@
+Imports System.Runtime.InteropServices
+
+<ClassInterface(ClassInterfaceType.AutoDual)>
+Public Class Logradouro
+    Inherits _Logradouro
+    ''' <summary>
+    ''' Runs sql as plain text with an empty parameter list; exceptions propagate.
+    ''' </summary>
+    Public Sub loadDefaultView(ByVal sql As String)
+        Try
+            Dim List As New Collections.Specialized.ListDictionary()
+            LoadFromSql(sql, List, UAUADODB.CommandTypeEnum.adCmdText)
+        Catch ex As Exception
+            Throw
+        End Try
+    End Sub
+End Class

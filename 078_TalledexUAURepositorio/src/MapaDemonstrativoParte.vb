@@ -1,0 +1,9 @@
+Imports System.Runtime.InteropServices
+
+''' <summary>
+''' AutoDual publishes all inherited public members to COM clients.
+''' </summary>
+<ClassInterface(ClassInterfaceType.AutoDual)>
+Public Class MapaDemonstrativoParte
+    Inherits _MapaDemonstrativoParte
+End Class

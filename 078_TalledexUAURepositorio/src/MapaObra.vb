@@ -1,0 +1,10 @@
+Imports System.Runtime.InteropServices
+
+''' <summary>
+''' AutoDual interface follows the base; changing members breaks early-bound clients.
+''' </summary>
+<ClassInterface(ClassInterfaceType.AutoDual)>
+Public Class MapaObra
+	Inherits _MapaObra
+
+End Class

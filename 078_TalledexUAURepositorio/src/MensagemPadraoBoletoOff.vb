@@ -1,0 +1,10 @@
+Imports System.Runtime.InteropServices
+
+''' <summary>
+''' AutoDual publishes all inherited public members to COM clients.
+''' </summary>
+<ClassInterface(ClassInterfaceType.AutoDual)>
+Public Class MensagemPadraoBoletoOff
+	Inherits _MensagemPadraoBoletoOff
+
+End Class

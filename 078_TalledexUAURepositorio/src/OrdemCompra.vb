@@ -1,0 +1,22 @@
+Imports System.Runtime.InteropServices
+
+''' <summary>
+''' COM-visible through AutoDual. It adds only loadDefaultView to _OrdemCompra.
+''' </summary>
+<ClassInterface(ClassInterfaceType.AutoDual)>
+Public Class OrdemCompra
+  Inherits _OrdemCompra
+
+
+  Public Sub loadDefaultView(ByVal sql As String)
+
+    Try
+      LoadFromSql(sql)
+
+    Catch ex As Exception
+      Throw
+    End Try
+
+  End Sub
+
+End Class

@@ -1,0 +1,14 @@
+<System.Runtime.InteropServices.ClassInterface(System.Runtime.InteropServices.ClassInterfaceType.AutoDual)> _
+Public Class Patrimonio
+    Inherits _Patrimonio
+    ''' <summary>
+    ''' Runs the SQL the caller builds, and a bare Throw keeps the original stack trace.
+    ''' </summary>
+    Public Sub loadDefaultView(ByVal sql As String)
+        Try
+            MyBase.LoadFromSql(sql)
+        Catch ex As Exception
+            Throw
+        End Try
+    End Sub
+End Class

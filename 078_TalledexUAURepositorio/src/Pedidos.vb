@@ -1,0 +1,43 @@
+Imports Talledex.UAU.DAL
+
+<System.Runtime.InteropServices.ClassInterface(System.Runtime.InteropServices.ClassInterfaceType.AutoDual)> _
+Public Class Pedidos
+    Inherits _Pedidos
+    Implements IListable
+
+    Public ReadOnly Property QuantidadeRegistros() As Integer Implements IListable.QuantidadeRegistros
+        Get
+            Return MyBase.RowCount
+        End Get
+    End Property
+
+    ''' <summary>
+    ''' This is Private, so callers reach it only through an IListable reference.
+    ''' </summary>
+    Private ReadOnly Property Registros() As UAUrecordset Implements IListable.Registros
+        Get
+            Return Me.DefaultView
+        End Get
+    End Property
+
+    ''' <summary>
+    ''' The same base loader as loadDefaultView, exposed through the IListable contract.
+    ''' </summary>
+    Public Sub CarregarConsulta(query As String) Implements IListable.CarregarConsulta
+        MyBase.LoadFromSql(query)
+    End Sub
+
+    Sub New()
+        MyBase.New()
+    End Sub
+
+    Public Sub loadDefaultView(ByVal sql As String)
+        Try
+            MyBase.LoadFromSql(sql)
+        Catch ex As Exception
+            ' A bare Throw rethrows with the original stack trace intact.
+            Throw
+        End Try
+    End Sub
+
+End Class

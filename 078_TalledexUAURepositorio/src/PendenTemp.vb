@@ -1,0 +1,8 @@
+''' <summary>
+''' The COM vtable follows member order under AutoDual, so keep it fixed.
+''' </summary>
+<System.Runtime.InteropServices.ClassInterface(System.Runtime.InteropServices.ClassInterfaceType.AutoDual)> _
+Public Class PendenTemp
+    Inherits _PendenTemp
+
+End Class

@@ -1,0 +1,15 @@
+<System.Runtime.InteropServices.ClassInterface(System.Runtime.InteropServices.ClassInterfaceType.AutoDual)> _
+Public Class PlanoContas
+    Inherits _PlanoContas
+
+    ''' <summary>
+    ''' Runs the caller's SQL, and a bare Throw keeps the original stack trace.
+    ''' </summary>
+    Public Sub loadDefaultView(ByVal sql As String)
+        Try
+            MyBase.LoadFromSql(sql)
+        Catch ex As Exception
+            Throw
+        End Try
+    End Sub
+End Class

@@ -1,0 +1,25 @@
+Imports Talledex.UAU.DAL
+
+''' <summary>
+''' Exposed to COM through an AutoDual class interface, so its inherited public members are
+''' callable from COM clients.
+''' </summary>
+<System.Runtime.InteropServices.ClassInterface(System.Runtime.InteropServices.ClassInterfaceType.AutoDual)> _
+Public Class PlanoSaudeFaixas
+    Inherits _PlanoSaudeFaixas
+
+#Region "Load By"
+    ''' <summary>
+    ''' Runs the given query text unchanged through LoadFromSql; Throw rethrows with the
+    ''' original stack trace.
+    ''' </summary>
+    Public Sub loadDefaultView(ByVal sql As String)
+        Try
+            Me.LoadFromSql(sql)
+        Catch ex As System.Exception
+            Throw
+        End Try
+    End Sub
+#End Region
+
+End Class

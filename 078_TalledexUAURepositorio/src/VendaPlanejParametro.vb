@@ -1,0 +1,24 @@
+Imports System.Runtime.InteropServices
+
+<ClassInterface(ClassInterfaceType.AutoDual)> _
+Public Class VendaPlanejParametro
+    Inherits _VendaPlanejParametro
+
+    Public Sub New()
+        MyBase.New()
+    End Sub
+
+
+    ''' <summary>
+    ''' The bare Throw rethrows with the stack trace intact.
+    ''' </summary>
+    Public Sub loadDefaultView(ByVal sql As String)
+        Try
+            Me.LoadFromSql(sql)
+        Catch ex As Exception
+            Throw
+        End Try
+    End Sub
+
+
+End Class

@@ -1,0 +1,10 @@
+Imports System.Runtime.InteropServices
+
+''' <summary>
+''' No own members; COM reaches the base class's members through the dual interface.
+''' </summary>
+<ClassInterface(ClassInterfaceType.AutoDual)> _
+Public Class VendasLogParc
+    Inherits _VendasLogParc
+
+End Class

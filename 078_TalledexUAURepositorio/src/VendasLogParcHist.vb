@@ -1,0 +1,10 @@
+Imports System.Runtime.InteropServices
+
+''' <summary>
+''' Empty subclass; AutoDual exposes the inherited members to COM.
+''' </summary>
+<ClassInterface(ClassInterfaceType.AutoDual)> _
+Public Class VendasLogParcHist
+    Inherits _VendasLogParcHist
+
+End Class

@@ -1,0 +1,10 @@
+Imports System.Runtime.InteropServices
+
+''' <summary>
+''' Empty subclass; the dual interface publishes the inherited members to COM.
+''' </summary>
+<ClassInterface(ClassInterfaceType.AutoDual)> _
+Public Class VendasSeguroHist
+    Inherits _VendasSeguroHist
+
+End Class

@@ -1,0 +1,3 @@
+Imports Talledex.UAU.DAL
+Partial Class _AuditoriaContabil : Inherits TABELA(Of Talledex.UAU.DAL.IAuditoriaContabilRegistro, Talledex.UAU.DAL._AuditoriaContabil)
+   End Class

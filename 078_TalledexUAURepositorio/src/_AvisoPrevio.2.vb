@@ -1,0 +1,3 @@
+Imports Talledex.UAU.DAL
+Partial Class _AvisoPrevio : Inherits TABELA(Of Talledex.UAU.DAL.IAvisoPrevioRegistro, Talledex.UAU.DAL._AvisoPrevio)
+   End Class

@@ -1,0 +1,3 @@
+Imports Talledex.UAU.DAL
+Partial Class _BancoHoraSindicato : Inherits TABELA(Of Talledex.UAU.DAL.IBancoHoraSindicatoRegistro, Talledex.UAU.DAL._BancoHoraSindicato)
+   End Class

@@ -1,0 +1,3 @@
+Imports Talledex.UAU.DAL
+Partial Class _Boleto : Inherits TABELA(Of Talledex.UAU.DAL.IBoletoRegistro, Talledex.UAU.DAL._Boleto)
+   End Class

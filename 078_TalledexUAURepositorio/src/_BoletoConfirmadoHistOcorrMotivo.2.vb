@@ -1,0 +1,3 @@
+Imports Talledex.UAU.DAL
+Partial Class _BoletoConfirmadoHistOcorrMotivo : Inherits TABELA(Of Talledex.UAU.DAL.IBoletoConfirmadoHistOcorrMotivoRegistro, Talledex.UAU.DAL._BoletoConfirmadoHistOcorrMotivo)
+End Class

@@ -1,0 +1,3 @@
+Imports Talledex.UAU.DAL
+Partial Class _CampanhaDescontoFaixasMesesAntec : Inherits TABELA(Of Talledex.UAU.DAL.ICampanhaDescontoFaixasMesesAntecRegistro, Talledex.UAU.DAL._CampanhaDescontoFaixasMesesAntec)
+End Class

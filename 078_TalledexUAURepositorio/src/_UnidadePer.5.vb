@@ -1,0 +1,903 @@
+Imports Talledex.UAU.DAL
+
+Partial Public MustInherit Class _UnidadePer
+	Inherits SqlClientEntity
+	''' <summary>
+	''' Deletes one unit in the database, then removes the same row from the loaded recordset so
+	''' the in-memory view does not keep showing it. The recordset lookup matches only on
+	''' Empresa_unid, Prod_unid and NumPer_unid.
+	''' </summary>
+	Public Overloads Sub Delete(ByVal objUnidadePerInfo As UnidadePerInfo)
+		Dim obj As New UnidadePer()
+		Try
+			' Validation runs first, so if it throws, neither the database nor the recordset
+			' is touched. Its arguments go in the order Empresa, NumPer, Prod, which is not
+			' the order the key fields are declared in; keep that order when editing.
+			Me.ValidaDELETE(objUnidadePerInfo.Empresa_unid,objUnidadePerInfo.NumPer_unid,objUnidadePerInfo.Prod_unid)
+
+			' The database delete comes before the recordset update, so a failure here leaves
+			' the loaded rows unchanged.
+			MyBase.Delete(objUnidadePerInfo)
+
+			' With no loaded rows there is nothing to keep in step, so position and filter are
+			' not stored or restored.
+			If (MyBase.RowCount <> 0) Then
+				' Paired with RestaurarPosicaoFiltro below, which runs only on the success
+				' path; there is no Finally block, so a throw between the two skips the
+				' restore.
+				MyBase.ArmazenarPosicaoEFiltro()
+				' A fresh info object carries only the three key values, so the lookup goes by
+				' the key alone and ignores every other field of the passed object.
+				Dim objKeyInfo As New UnidadePerInfo()
+				objKeyInfo.Empresa_unid = objUnidadePerInfo.Empresa_unid
+				objKeyInfo.Prod_unid = objUnidadePerInfo.Prod_unid
+				objKeyInfo.NumPer_unid = objUnidadePerInfo.NumPer_unid
+				MyBase.FindByPrimaryKey(objKeyInfo)
+				' EOF after the lookup means the row is not in the loaded set. In that case
+				' only the database delete has happened, and the recordset is left as it was.
+				If (Not DefaultView.EOF) Then
+					' adAffectCurrent limits the delete to the row the lookup positioned on;
+					' other rows in the view are untouched.
+					DefaultView.Delete(UAUADODB.AffectEnum.adAffectCurrent)
+					' Uses the same current-record scope as the delete above, so only the row
+					' just removed is affected.
+					AcceptChanges(UAUADODB.AffectEnum.adAffectCurrent)
+				End If
+				MyBase.RestaurarPosicaoFiltro()
+			End If
+		Catch ex As Exception
+			' Rethrows the same exception with its original stack, so callers see validation
+			' and delete failures exactly as raised.
+			Throw
+		End Try
+	End Sub
+	''' <summary>
+	''' Copies the current record into a new UnidadePerInfo. It always returns an object; on an
+	''' empty recordset every field keeps the value a new UnidadePerInfo starts with.
+	''' </summary>
+	Public Function GetInfoData() As UnidadePerInfo
+		Dim objInfo As New UnidadePerInfo()
+		' This is false only when EOF and BOF are both set, which is how ADO reports an empty
+		' recordset.
+		If CBool(Not DefaultView.EOF) OrElse CBool(Not DefaultView.BOF) Then
+			' The three key columns, Vendido_unid, UsrCad_unid and DataCad_unid are copied
+			' with no null check. Every other column is checked first.
+			objInfo.Empresa_unid = Me.Empresa_unid
+			objInfo.Prod_unid = Me.Prod_unid
+			objInfo.NumPer_unid = Me.NumPer_unid
+			' A null column is not copied, so the info property keeps its initial value. The
+			' column name strings here must match the names returned by UnidadePerColumnNames,
+			' including their capitalization.
+			If MyBase.IsColumnNull("Obra_unid") Then
+				MyBase.SetColumnNull("Obra_unid")
+			Else
+				objInfo.Obra_unid = Me.Obra_unid
+			End If
+			If MyBase.IsColumnNull("Qtde_unid") Then
+				MyBase.SetColumnNull("Qtde_unid")
+			Else
+				objInfo.Qtde_unid = Me.Qtde_unid
+			End If
+			objInfo.Vendido_unid = Me.Vendido_unid
+			If MyBase.IsColumnNull("Codigo_Unid") Then
+				MyBase.SetColumnNull("Codigo_Unid")
+			Else
+				objInfo.Codigo_Unid = Me.Codigo_Unid
+			End If
+			If MyBase.IsColumnNull("PorcentPr_Unid") Then
+				MyBase.SetColumnNull("PorcentPr_Unid")
+			Else
+				objInfo.PorcentPr_Unid = Me.PorcentPr_Unid
+			End If
+			If MyBase.IsColumnNull("C1_unid") Then
+				MyBase.SetColumnNull("C1_unid")
+			Else
+				objInfo.C1_unid = Me.C1_unid
+			End If
+			If MyBase.IsColumnNull("C2_unid") Then
+				MyBase.SetColumnNull("C2_unid")
+			Else
+				objInfo.C2_unid = Me.C2_unid
+			End If
+			If MyBase.IsColumnNull("C3_unid") Then
+				MyBase.SetColumnNull("C3_unid")
+			Else
+				objInfo.C3_unid = Me.C3_unid
+			End If
+			If MyBase.IsColumnNull("C4_unid") Then
+				MyBase.SetColumnNull("C4_unid")
+			Else
+				objInfo.C4_unid = Me.C4_unid
+			End If
+			If MyBase.IsColumnNull("C5_unid") Then
+				MyBase.SetColumnNull("C5_unid")
+			Else
+				objInfo.C5_unid = Me.C5_unid
+			End If
+			If MyBase.IsColumnNull("C6_unid") Then
+				MyBase.SetColumnNull("C6_unid")
+			Else
+				objInfo.C6_unid = Me.C6_unid
+			End If
+			If MyBase.IsColumnNull("C7_unid") Then
+				MyBase.SetColumnNull("C7_unid")
+			Else
+				objInfo.C7_unid = Me.C7_unid
+			End If
+			If MyBase.IsColumnNull("C8_unid") Then
+				MyBase.SetColumnNull("C8_unid")
+			Else
+				objInfo.C8_unid = Me.C8_unid
+			End If
+			If MyBase.IsColumnNull("C9_unid") Then
+				MyBase.SetColumnNull("C9_unid")
+			Else
+				objInfo.C9_unid = Me.C9_unid
+			End If
+			If MyBase.IsColumnNull("C10_unid") Then
+				MyBase.SetColumnNull("C10_unid")
+			Else
+				objInfo.C10_unid = Me.C10_unid
+			End If
+			If MyBase.IsColumnNull("C11_unid") Then
+				MyBase.SetColumnNull("C11_unid")
+			Else
+				objInfo.C11_unid = Me.C11_unid
+			End If
+			If MyBase.IsColumnNull("C12_unid") Then
+				MyBase.SetColumnNull("C12_unid")
+			Else
+				objInfo.C12_unid = Me.C12_unid
+			End If
+			If MyBase.IsColumnNull("C13_unid") Then
+				MyBase.SetColumnNull("C13_unid")
+			Else
+				objInfo.C13_unid = Me.C13_unid
+			End If
+			If MyBase.IsColumnNull("C14_unid") Then
+				MyBase.SetColumnNull("C14_unid")
+			Else
+				objInfo.C14_unid = Me.C14_unid
+			End If
+			If MyBase.IsColumnNull("C15_unid") Then
+				MyBase.SetColumnNull("C15_unid")
+			Else
+				objInfo.C15_unid = Me.C15_unid
+			End If
+			If MyBase.IsColumnNull("C16_unid") Then
+				MyBase.SetColumnNull("C16_unid")
+			Else
+				objInfo.C16_unid = Me.C16_unid
+			End If
+			If MyBase.IsColumnNull("C17_unid") Then
+				MyBase.SetColumnNull("C17_unid")
+			Else
+				objInfo.C17_unid = Me.C17_unid
+			End If
+			If MyBase.IsColumnNull("C18_unid") Then
+				MyBase.SetColumnNull("C18_unid")
+			Else
+				objInfo.C18_unid = Me.C18_unid
+			End If
+			If MyBase.IsColumnNull("C19_unid") Then
+				MyBase.SetColumnNull("C19_unid")
+			Else
+				objInfo.C19_unid = Me.C19_unid
+			End If
+			If MyBase.IsColumnNull("C20_unid") Then
+				MyBase.SetColumnNull("C20_unid")
+			Else
+				objInfo.C20_unid = Me.C20_unid
+			End If
+			If MyBase.IsColumnNull("C21_unid") Then
+				MyBase.SetColumnNull("C21_unid")
+			Else
+				objInfo.C21_unid = Me.C21_unid
+			End If
+			If MyBase.IsColumnNull("C22_unid") Then
+				MyBase.SetColumnNull("C22_unid")
+			Else
+				objInfo.C22_unid = Me.C22_unid
+			End If
+			If MyBase.IsColumnNull("C23_unid") Then
+				MyBase.SetColumnNull("C23_unid")
+			Else
+				objInfo.C23_unid = Me.C23_unid
+			End If
+			If MyBase.IsColumnNull("C24_unid") Then
+				MyBase.SetColumnNull("C24_unid")
+			Else
+				objInfo.C24_unid = Me.C24_unid
+			End If
+			If MyBase.IsColumnNull("C25_unid") Then
+				MyBase.SetColumnNull("C25_unid")
+			Else
+				objInfo.C25_unid = Me.C25_unid
+			End If
+			If MyBase.IsColumnNull("C26_unid") Then
+				MyBase.SetColumnNull("C26_unid")
+			Else
+				objInfo.C26_unid = Me.C26_unid
+			End If
+			If MyBase.IsColumnNull("C27_unid") Then
+				MyBase.SetColumnNull("C27_unid")
+			Else
+				objInfo.C27_unid = Me.C27_unid
+			End If
+			If MyBase.IsColumnNull("C28_unid") Then
+				MyBase.SetColumnNull("C28_unid")
+			Else
+				objInfo.C28_unid = Me.C28_unid
+			End If
+			If MyBase.IsColumnNull("C29_unid") Then
+				MyBase.SetColumnNull("C29_unid")
+			Else
+				objInfo.C29_unid = Me.C29_unid
+			End If
+			If MyBase.IsColumnNull("C30_unid") Then
+				MyBase.SetColumnNull("C30_unid")
+			Else
+				objInfo.C30_unid = Me.C30_unid
+			End If
+			If MyBase.IsColumnNull("C31_unid") Then
+				MyBase.SetColumnNull("C31_unid")
+			Else
+				objInfo.C31_unid = Me.C31_unid
+			End If
+			If MyBase.IsColumnNull("C32_unid") Then
+				MyBase.SetColumnNull("C32_unid")
+			Else
+				objInfo.C32_unid = Me.C32_unid
+			End If
+			If MyBase.IsColumnNull("C33_unid") Then
+				MyBase.SetColumnNull("C33_unid")
+			Else
+				objInfo.C33_unid = Me.C33_unid
+			End If
+			If MyBase.IsColumnNull("C34_unid") Then
+				MyBase.SetColumnNull("C34_unid")
+			Else
+				objInfo.C34_unid = Me.C34_unid
+			End If
+			If MyBase.IsColumnNull("C35_unid") Then
+				MyBase.SetColumnNull("C35_unid")
+			Else
+				objInfo.C35_unid = Me.C35_unid
+			End If
+			If MyBase.IsColumnNull("C36_unid") Then
+				MyBase.SetColumnNull("C36_unid")
+			Else
+				objInfo.C36_unid = Me.C36_unid
+			End If
+			If MyBase.IsColumnNull("C37_unid") Then
+				MyBase.SetColumnNull("C37_unid")
+			Else
+				objInfo.C37_unid = Me.C37_unid
+			End If
+			If MyBase.IsColumnNull("C38_unid") Then
+				MyBase.SetColumnNull("C38_unid")
+			Else
+				objInfo.C38_unid = Me.C38_unid
+			End If
+			If MyBase.IsColumnNull("C39_unid") Then
+				MyBase.SetColumnNull("C39_unid")
+			Else
+				objInfo.C39_unid = Me.C39_unid
+			End If
+			If MyBase.IsColumnNull("C40_unid") Then
+				MyBase.SetColumnNull("C40_unid")
+			Else
+				objInfo.C40_unid = Me.C40_unid
+			End If
+			If MyBase.IsColumnNull("C41_unid") Then
+				MyBase.SetColumnNull("C41_unid")
+			Else
+				objInfo.C41_unid = Me.C41_unid
+			End If
+			If MyBase.IsColumnNull("C42_unid") Then
+				MyBase.SetColumnNull("C42_unid")
+			Else
+				objInfo.C42_unid = Me.C42_unid
+			End If
+			If MyBase.IsColumnNull("C43_unid") Then
+				MyBase.SetColumnNull("C43_unid")
+			Else
+				objInfo.C43_unid = Me.C43_unid
+			End If
+			If MyBase.IsColumnNull("C44_unid") Then
+				MyBase.SetColumnNull("C44_unid")
+			Else
+				objInfo.C44_unid = Me.C44_unid
+			End If
+			If MyBase.IsColumnNull("C45_unid") Then
+				MyBase.SetColumnNull("C45_unid")
+			Else
+				objInfo.C45_unid = Me.C45_unid
+			End If
+			If MyBase.IsColumnNull("Anexos_unid") Then
+				MyBase.SetColumnNull("Anexos_unid")
+			Else
+				objInfo.Anexos_unid = Me.Anexos_unid
+			End If
+			If MyBase.IsColumnNull("Identificador_unid") Then
+				MyBase.SetColumnNull("Identificador_unid")
+			Else
+				objInfo.Identificador_unid = Me.Identificador_unid
+			End If
+			' Like the key columns, these two are read without a null check.
+			objInfo.UsrCad_unid = Me.UsrCad_unid
+			objInfo.DataCad_unid = Me.DataCad_unid
+			If MyBase.IsColumnNull("ValPreco_unid") Then
+				MyBase.SetColumnNull("ValPreco_unid")
+			Else
+				objInfo.ValPreco_unid = Me.ValPreco_unid
+			End If
+			If MyBase.IsColumnNull("FracaoIdeal_unid") Then
+				MyBase.SetColumnNull("FracaoIdeal_unid")
+			Else
+				objInfo.FracaoIdeal_unid = Me.FracaoIdeal_unid
+			End If
+			If MyBase.IsColumnNull("NumObe_unid") Then
+				MyBase.SetColumnNull("NumObe_unid")
+			Else
+				objInfo.NumObe_unid = Me.NumObe_unid
+			End If
+			If MyBase.IsColumnNull("ObjEspelhoTop_unid") Then
+				MyBase.SetColumnNull("ObjEspelhoTop_unid")
+			Else
+				objInfo.ObjEspelhoTop_unid = Me.ObjEspelhoTop_unid
+			End If
+			If MyBase.IsColumnNull("ObjEspelhoLeft_unid") Then
+				MyBase.SetColumnNull("ObjEspelhoLeft_unid")
+			Else
+				objInfo.ObjEspelhoLeft_unid = Me.ObjEspelhoLeft_unid
+			End If
+			If MyBase.IsColumnNull("PorcentComissao_unid") Then
+				MyBase.SetColumnNull("PorcentComissao_unid")
+			Else
+				objInfo.PorcentComissao_unid = Me.PorcentComissao_unid
+			End If
+			If MyBase.IsColumnNull("CodTipProd_unid") Then
+				MyBase.SetColumnNull("CodTipProd_unid")
+			Else
+				objInfo.CodTipProd_unid = Me.CodTipProd_unid
+			End If
+			If MyBase.IsColumnNull("NumCategStatus_unid") Then
+				MyBase.SetColumnNull("NumCategStatus_unid")
+			Else
+				objInfo.NumCategStatus_unid = Me.NumCategStatus_unid
+			End If
+			If MyBase.IsColumnNull("FracaoIdealDecimal_unid") Then
+				MyBase.SetColumnNull("FracaoIdealDecimal_unid")
+			Else
+				objInfo.FracaoIdealDecimal_unid = Me.FracaoIdealDecimal_unid
+			End If
+			If MyBase.IsColumnNull("DataEntregaChaves_unid") Then
+				MyBase.SetColumnNull("DataEntregaChaves_unid")
+			Else
+				objInfo.DataEntregaChaves_unid = Me.DataEntregaChaves_unid
+			End If
+			If MyBase.IsColumnNull("DataReconhecimentoReceitaMapa_unid") Then
+				MyBase.SetColumnNull("DataReconhecimentoReceitaMapa_unid")
+			Else
+				objInfo.DataReconhecimentoReceitaMapa_unid = Me.DataReconhecimentoReceitaMapa_unid
+			End If
+			If MyBase.IsColumnNull("UnidadeVendidaDacao_unid") Then
+				MyBase.SetColumnNull("UnidadeVendidaDacao_unid")
+			Else
+				objInfo.UnidadeVendidaDacao_unid = Me.UnidadeVendidaDacao_unid
+			End If
+		End If
+
+		Return objInfo
+	End Function
+#Region " UnidadePerColumnNames nested class "
+	''' <summary>
+	''' Hidden from COM clients, unlike UnidadePerColumnNames below.
+	''' </summary>
+	<System.Runtime.InteropServices.ComVisible(False)> _
+	Public Class Parameters
+		''' <summary>
+		''' Each property calls the factory on every read rather than holding a shared field.
+		''' Names are the column name with an @ prefix. Numeric and date types pass size 0; only
+		''' VarChar passes a length.
+		''' </summary>
+		Public Shared ReadOnly Property Empresa_unid() As UAUADODB.Parameter
+			Get
+				' Empresa_unid is SmallInt, while Prod_unid and NumPer_unid are Int. The key
+				' parameters must keep these types so they match the key values used in
+				' Delete.
+				Return UAUADODBUtil.CriaADODBAParameter("@Empresa_unid", System.Data.SqlDbType.SmallInt, 0)
+			End Get
+		End Property
+		Public Shared ReadOnly Property Prod_unid() As UAUADODB.Parameter
+			Get
+				Return UAUADODBUtil.CriaADODBAParameter("@Prod_unid", System.Data.SqlDbType.Int, 0)
+			End Get
+		End Property
+		Public Shared ReadOnly Property NumPer_unid() As UAUADODB.Parameter
+			Get
+				Return UAUADODBUtil.CriaADODBAParameter("@NumPer_unid", System.Data.SqlDbType.Int, 0)
+			End Get
+		End Property
+		Public Shared ReadOnly Property Obra_unid() As UAUADODB.Parameter
+			Get
+				' Obra_unid is declared with length 5; longer text does not fit the declared
+				' size.
+				Return UAUADODBUtil.CriaADODBAParameter("@Obra_unid", System.Data.SqlDbType.VarChar, 5)
+			End Get
+		End Property
+		Public Shared ReadOnly Property Qtde_unid() As UAUADODB.Parameter
+			Get
+				' Decimal columns use the ADO adDouble overload with two extra numbers. Here
+				' 18 and 6 give 18 digits with 6 after the point, leaving 12 before it.
+				Return UAUADODBUtil.CriaADODBAParameter("@Qtde_unid", UAUADODB.DataTypeEnum.adDouble, 18, 6)
+			End Get
+		End Property
+		Public Shared ReadOnly Property Vendido_unid() As UAUADODB.Parameter
+			Get
+				' TinyInt holds 0 to 255.
+				Return UAUADODBUtil.CriaADODBAParameter("@Vendido_unid", System.Data.SqlDbType.TinyInt, 0)
+			End Get
+		End Property
+		Public Shared ReadOnly Property Codigo_Unid() As UAUADODB.Parameter
+			Get
+				' Spelled Codigo_Unid with a capital U, unlike most columns; keep the exact
+				' spelling in GetInfoData, here and in UnidadePerColumnNames.
+				Return UAUADODBUtil.CriaADODBAParameter("@Codigo_Unid", System.Data.SqlDbType.VarChar, 5)
+			End Get
+		End Property
+		Public Shared ReadOnly Property PorcentPr_Unid() As UAUADODB.Parameter
+			Get
+				' Same capital U as Codigo_Unid.
+				Return UAUADODBUtil.CriaADODBAParameter("@PorcentPr_Unid", UAUADODB.DataTypeEnum.adDouble, 18, 6)
+			End Get
+		End Property
+		Public Shared ReadOnly Property C1_unid() As UAUADODB.Parameter
+			Get
+				' C1_unid through C45_unid all share VarChar 175, but each has its own
+				' property, so widening one column means changing only that property.
+				Return UAUADODBUtil.CriaADODBAParameter("@C1_unid", System.Data.SqlDbType.VarChar, 175)
+			End Get
+		End Property
+		Public Shared ReadOnly Property C2_unid() As UAUADODB.Parameter
+			Get
+				Return UAUADODBUtil.CriaADODBAParameter("@C2_unid", System.Data.SqlDbType.VarChar, 175)
+			End Get
+		End Property
+		Public Shared ReadOnly Property C3_unid() As UAUADODB.Parameter
+			Get
+				Return UAUADODBUtil.CriaADODBAParameter("@C3_unid", System.Data.SqlDbType.VarChar, 175)
+			End Get
+		End Property
+		Public Shared ReadOnly Property C4_unid() As UAUADODB.Parameter
+			Get
+				Return UAUADODBUtil.CriaADODBAParameter("@C4_unid", System.Data.SqlDbType.VarChar, 175)
+			End Get
+		End Property
+		Public Shared ReadOnly Property C5_unid() As UAUADODB.Parameter
+			Get
+				Return UAUADODBUtil.CriaADODBAParameter("@C5_unid", System.Data.SqlDbType.VarChar, 175)
+			End Get
+		End Property
+		Public Shared ReadOnly Property C6_unid() As UAUADODB.Parameter
+			Get
+				Return UAUADODBUtil.CriaADODBAParameter("@C6_unid", System.Data.SqlDbType.VarChar, 175)
+			End Get
+		End Property
+		Public Shared ReadOnly Property C7_unid() As UAUADODB.Parameter
+			Get
+				Return UAUADODBUtil.CriaADODBAParameter("@C7_unid", System.Data.SqlDbType.VarChar, 175)
+			End Get
+		End Property
+		Public Shared ReadOnly Property C8_unid() As UAUADODB.Parameter
+			Get
+				Return UAUADODBUtil.CriaADODBAParameter("@C8_unid", System.Data.SqlDbType.VarChar, 175)
+			End Get
+		End Property
+		Public Shared ReadOnly Property C9_unid() As UAUADODB.Parameter
+			Get
+				Return UAUADODBUtil.CriaADODBAParameter("@C9_unid", System.Data.SqlDbType.VarChar, 175)
+			End Get
+		End Property
+		Public Shared ReadOnly Property C10_unid() As UAUADODB.Parameter
+			Get
+				Return UAUADODBUtil.CriaADODBAParameter("@C10_unid", System.Data.SqlDbType.VarChar, 175)
+			End Get
+		End Property
+		Public Shared ReadOnly Property C11_unid() As UAUADODB.Parameter
+			Get
+				Return UAUADODBUtil.CriaADODBAParameter("@C11_unid", System.Data.SqlDbType.VarChar, 175)
+			End Get
+		End Property
+		Public Shared ReadOnly Property C12_unid() As UAUADODB.Parameter
+			Get
+				Return UAUADODBUtil.CriaADODBAParameter("@C12_unid", System.Data.SqlDbType.VarChar, 175)
+			End Get
+		End Property
+		Public Shared ReadOnly Property C13_unid() As UAUADODB.Parameter
+			Get
+				Return UAUADODBUtil.CriaADODBAParameter("@C13_unid", System.Data.SqlDbType.VarChar, 175)
+			End Get
+		End Property
+		Public Shared ReadOnly Property C14_unid() As UAUADODB.Parameter
+			Get
+				Return UAUADODBUtil.CriaADODBAParameter("@C14_unid", System.Data.SqlDbType.VarChar, 175)
+			End Get
+		End Property
+		Public Shared ReadOnly Property C15_unid() As UAUADODB.Parameter
+			Get
+				Return UAUADODBUtil.CriaADODBAParameter("@C15_unid", System.Data.SqlDbType.VarChar, 175)
+			End Get
+		End Property
+		Public Shared ReadOnly Property C16_unid() As UAUADODB.Parameter
+			Get
+				Return UAUADODBUtil.CriaADODBAParameter("@C16_unid", System.Data.SqlDbType.VarChar, 175)
+			End Get
+		End Property
+		Public Shared ReadOnly Property C17_unid() As UAUADODB.Parameter
+			Get
+				Return UAUADODBUtil.CriaADODBAParameter("@C17_unid", System.Data.SqlDbType.VarChar, 175)
+			End Get
+		End Property
+		Public Shared ReadOnly Property C18_unid() As UAUADODB.Parameter
+			Get
+				Return UAUADODBUtil.CriaADODBAParameter("@C18_unid", System.Data.SqlDbType.VarChar, 175)
+			End Get
+		End Property
+		Public Shared ReadOnly Property C19_unid() As UAUADODB.Parameter
+			Get
+				Return UAUADODBUtil.CriaADODBAParameter("@C19_unid", System.Data.SqlDbType.VarChar, 175)
+			End Get
+		End Property
+		Public Shared ReadOnly Property C20_unid() As UAUADODB.Parameter
+			Get
+				Return UAUADODBUtil.CriaADODBAParameter("@C20_unid", System.Data.SqlDbType.VarChar, 175)
+			End Get
+		End Property
+		Public Shared ReadOnly Property C21_unid() As UAUADODB.Parameter
+			Get
+				Return UAUADODBUtil.CriaADODBAParameter("@C21_unid", System.Data.SqlDbType.VarChar, 175)
+			End Get
+		End Property
+		Public Shared ReadOnly Property C22_unid() As UAUADODB.Parameter
+			Get
+				Return UAUADODBUtil.CriaADODBAParameter("@C22_unid", System.Data.SqlDbType.VarChar, 175)
+			End Get
+		End Property
+		Public Shared ReadOnly Property C23_unid() As UAUADODB.Parameter
+			Get
+				Return UAUADODBUtil.CriaADODBAParameter("@C23_unid", System.Data.SqlDbType.VarChar, 175)
+			End Get
+		End Property
+		Public Shared ReadOnly Property C24_unid() As UAUADODB.Parameter
+			Get
+				Return UAUADODBUtil.CriaADODBAParameter("@C24_unid", System.Data.SqlDbType.VarChar, 175)
+			End Get
+		End Property
+		Public Shared ReadOnly Property C25_unid() As UAUADODB.Parameter
+			Get
+				Return UAUADODBUtil.CriaADODBAParameter("@C25_unid", System.Data.SqlDbType.VarChar, 175)
+			End Get
+		End Property
+		Public Shared ReadOnly Property C26_unid() As UAUADODB.Parameter
+			Get
+				Return UAUADODBUtil.CriaADODBAParameter("@C26_unid", System.Data.SqlDbType.VarChar, 175)
+			End Get
+		End Property
+		Public Shared ReadOnly Property C27_unid() As UAUADODB.Parameter
+			Get
+				Return UAUADODBUtil.CriaADODBAParameter("@C27_unid", System.Data.SqlDbType.VarChar, 175)
+			End Get
+		End Property
+		Public Shared ReadOnly Property C28_unid() As UAUADODB.Parameter
+			Get
+				Return UAUADODBUtil.CriaADODBAParameter("@C28_unid", System.Data.SqlDbType.VarChar, 175)
+			End Get
+		End Property
+		Public Shared ReadOnly Property C29_unid() As UAUADODB.Parameter
+			Get
+				Return UAUADODBUtil.CriaADODBAParameter("@C29_unid", System.Data.SqlDbType.VarChar, 175)
+			End Get
+		End Property
+		Public Shared ReadOnly Property C30_unid() As UAUADODB.Parameter
+			Get
+				Return UAUADODBUtil.CriaADODBAParameter("@C30_unid", System.Data.SqlDbType.VarChar, 175)
+			End Get
+		End Property
+		Public Shared ReadOnly Property C31_unid() As UAUADODB.Parameter
+			Get
+				Return UAUADODBUtil.CriaADODBAParameter("@C31_unid", System.Data.SqlDbType.VarChar, 175)
+			End Get
+		End Property
+		Public Shared ReadOnly Property C32_unid() As UAUADODB.Parameter
+			Get
+				Return UAUADODBUtil.CriaADODBAParameter("@C32_unid", System.Data.SqlDbType.VarChar, 175)
+			End Get
+		End Property
+		Public Shared ReadOnly Property C33_unid() As UAUADODB.Parameter
+			Get
+				Return UAUADODBUtil.CriaADODBAParameter("@C33_unid", System.Data.SqlDbType.VarChar, 175)
+			End Get
+		End Property
+		Public Shared ReadOnly Property C34_unid() As UAUADODB.Parameter
+			Get
+				Return UAUADODBUtil.CriaADODBAParameter("@C34_unid", System.Data.SqlDbType.VarChar, 175)
+			End Get
+		End Property
+		Public Shared ReadOnly Property C35_unid() As UAUADODB.Parameter
+			Get
+				Return UAUADODBUtil.CriaADODBAParameter("@C35_unid", System.Data.SqlDbType.VarChar, 175)
+			End Get
+		End Property
+		Public Shared ReadOnly Property C36_unid() As UAUADODB.Parameter
+			Get
+				Return UAUADODBUtil.CriaADODBAParameter("@C36_unid", System.Data.SqlDbType.VarChar, 175)
+			End Get
+		End Property
+		Public Shared ReadOnly Property C37_unid() As UAUADODB.Parameter
+			Get
+				Return UAUADODBUtil.CriaADODBAParameter("@C37_unid", System.Data.SqlDbType.VarChar, 175)
+			End Get
+		End Property
+		Public Shared ReadOnly Property C38_unid() As UAUADODB.Parameter
+			Get
+				Return UAUADODBUtil.CriaADODBAParameter("@C38_unid", System.Data.SqlDbType.VarChar, 175)
+			End Get
+		End Property
+		Public Shared ReadOnly Property C39_unid() As UAUADODB.Parameter
+			Get
+				Return UAUADODBUtil.CriaADODBAParameter("@C39_unid", System.Data.SqlDbType.VarChar, 175)
+			End Get
+		End Property
+		Public Shared ReadOnly Property C40_unid() As UAUADODB.Parameter
+			Get
+				Return UAUADODBUtil.CriaADODBAParameter("@C40_unid", System.Data.SqlDbType.VarChar, 175)
+			End Get
+		End Property
+		Public Shared ReadOnly Property C41_unid() As UAUADODB.Parameter
+			Get
+				Return UAUADODBUtil.CriaADODBAParameter("@C41_unid", System.Data.SqlDbType.VarChar, 175)
+			End Get
+		End Property
+		Public Shared ReadOnly Property C42_unid() As UAUADODB.Parameter
+			Get
+				Return UAUADODBUtil.CriaADODBAParameter("@C42_unid", System.Data.SqlDbType.VarChar, 175)
+			End Get
+		End Property
+		Public Shared ReadOnly Property C43_unid() As UAUADODB.Parameter
+			Get
+				Return UAUADODBUtil.CriaADODBAParameter("@C43_unid", System.Data.SqlDbType.VarChar, 175)
+			End Get
+		End Property
+		Public Shared ReadOnly Property C44_unid() As UAUADODB.Parameter
+			Get
+				Return UAUADODBUtil.CriaADODBAParameter("@C44_unid", System.Data.SqlDbType.VarChar, 175)
+			End Get
+		End Property
+		Public Shared ReadOnly Property C45_unid() As UAUADODB.Parameter
+			Get
+				Return UAUADODBUtil.CriaADODBAParameter("@C45_unid", System.Data.SqlDbType.VarChar, 175)
+			End Get
+		End Property
+		Public Shared ReadOnly Property Anexos_unid() As UAUADODB.Parameter
+			Get
+				' Anexos_unid is TinyInt, holding 0 to 255.
+				Return UAUADODBUtil.CriaADODBAParameter("@Anexos_unid", System.Data.SqlDbType.TinyInt, 0)
+			End Get
+		End Property
+		Public Shared ReadOnly Property Identificador_unid() As UAUADODB.Parameter
+			Get
+				' Identificador_unid and CodTipProd_unid both take up to 30 characters.
+				Return UAUADODBUtil.CriaADODBAParameter("@Identificador_unid", System.Data.SqlDbType.VarChar, 30)
+			End Get
+		End Property
+		Public Shared ReadOnly Property UsrCad_unid() As UAUADODB.Parameter
+			Get
+				' UsrCad_unid takes up to 8 characters.
+				Return UAUADODBUtil.CriaADODBAParameter("@UsrCad_unid", System.Data.SqlDbType.VarChar, 8)
+			End Get
+		End Property
+		Public Shared ReadOnly Property DataCad_unid() As UAUADODB.Parameter
+			Get
+				Return UAUADODBUtil.CriaADODBAParameter("@DataCad_unid", System.Data.SqlDbType.DateTime, 0)
+			End Get
+		End Property
+		Public Shared ReadOnly Property ValPreco_unid() As UAUADODB.Parameter
+			Get
+				' Same 18 and 6 as Qtde_unid: up to 12 digits before the point and 6 after.
+				Return UAUADODBUtil.CriaADODBAParameter("@ValPreco_unid", UAUADODB.DataTypeEnum.adDouble, 18, 6)
+			End Get
+		End Property
+		Public Shared ReadOnly Property FracaoIdeal_unid() As UAUADODB.Parameter
+			Get
+				' 18 and 15 leave 3 digits before the point, so values stay below 1000, for
+				' example 123.456789012345678 rounded to 15 places.
+				Return UAUADODBUtil.CriaADODBAParameter("@FracaoIdeal_unid", UAUADODB.DataTypeEnum.adDouble, 18, 15)
+			End Get
+		End Property
+		Public Shared ReadOnly Property NumObe_unid() As UAUADODB.Parameter
+			Get
+				Return UAUADODBUtil.CriaADODBAParameter("@NumObe_unid", System.Data.SqlDbType.Int, 0)
+			End Get
+		End Property
+		Public Shared ReadOnly Property ObjEspelhoTop_unid() As UAUADODB.Parameter
+			Get
+				Return UAUADODBUtil.CriaADODBAParameter("@ObjEspelhoTop_unid", System.Data.SqlDbType.Int, 0)
+			End Get
+		End Property
+		Public Shared ReadOnly Property ObjEspelhoLeft_unid() As UAUADODB.Parameter
+			Get
+				Return UAUADODBUtil.CriaADODBAParameter("@ObjEspelhoLeft_unid", System.Data.SqlDbType.Int, 0)
+			End Get
+		End Property
+		Public Shared ReadOnly Property PorcentComissao_unid() As UAUADODB.Parameter
+			Get
+				Return UAUADODBUtil.CriaADODBAParameter("@PorcentComissao_unid", UAUADODB.DataTypeEnum.adDouble, 18, 6)
+			End Get
+		End Property
+		Public Shared ReadOnly Property CodTipProd_unid() As UAUADODB.Parameter
+			Get
+				Return UAUADODBUtil.CriaADODBAParameter("@CodTipProd_unid", System.Data.SqlDbType.VarChar, 30)
+			End Get
+		End Property
+		Public Shared ReadOnly Property NumCategStatus_unid() As UAUADODB.Parameter
+			Get
+				Return UAUADODBUtil.CriaADODBAParameter("@NumCategStatus_unid", System.Data.SqlDbType.Int, 0)
+			End Get
+		End Property
+		Public Shared ReadOnly Property FracaoIdealDecimal_unid() As UAUADODB.Parameter
+			Get
+				' 18 and 17 leave a single digit before the point, so 0.12345678901234567 fits
+				' but 10 or more does not. This is narrower than FracaoIdeal_unid above.
+				Return UAUADODBUtil.CriaADODBAParameter("@FracaoIdealDecimal_unid", UAUADODB.DataTypeEnum.adDouble, 18, 17)
+			End Get
+		End Property
+		Public Shared ReadOnly Property DataEntregaChaves_unid() As UAUADODB.Parameter
+			Get
+				' Both delivery and revenue dates use DateTime with size 0, like DataCad_unid.
+				Return UAUADODBUtil.CriaADODBAParameter("@DataEntregaChaves_unid", System.Data.SqlDbType.DateTime, 0)
+			End Get
+		End Property
+		Public Shared ReadOnly Property DataReconhecimentoReceitaMapa_unid() As UAUADODB.Parameter
+			Get
+				Return UAUADODBUtil.CriaADODBAParameter("@DataReconhecimentoReceitaMapa_unid", System.Data.SqlDbType.DateTime, 0)
+			End Get
+		End Property
+		Public Shared ReadOnly Property UnidadeVendidaDacao_unid() As UAUADODB.Parameter
+			Get
+				' Bit carries 0 or 1.
+				Return UAUADODBUtil.CriaADODBAParameter("@UnidadeVendidaDacao_unid", System.Data.SqlDbType.Bit, 0)
+			End Get
+		End Property
+	End Class
+
+	<Microsoft.VisualBasic.ComClass()> _
+	Partial Public Class UnidadePerColumnNames
+		''' <summary>
+		''' ComClass exposes this type to COM, so the names are instance properties rather than
+		''' Shared ones. Each returns the literal column name, which must stay equal to the
+		''' string used for the same column in GetInfoData.
+		''' </summary>
+		Public ReadOnly Property Empresa_unid() As String
+			Get
+				Return "Empresa_unid"
+			End Get
+		End Property
+		Public ReadOnly Property Prod_unid() As String
+			Get
+				Return "Prod_unid"
+			End Get
+		End Property
+		Public ReadOnly Property NumPer_unid() As String
+			Get
+				Return "NumPer_unid"
+			End Get
+		End Property
+		Public ReadOnly Property Obra_unid() As String
+			Get
+				Return "Obra_unid"
+			End Get
+		End Property
+		Public ReadOnly Property Qtde_unid() As String
+			Get
+				Return "Qtde_unid"
+			End Get
+		End Property
+		Public ReadOnly Property Vendido_unid() As String
+			Get
+				Return "Vendido_unid"
+			End Get
+		End Property
+		Public ReadOnly Property Codigo_Unid() As String
+			Get
+				' Capital U, matching the Codigo_Unid checks in GetInfoData.
+				Return "Codigo_Unid"
+			End Get
+		End Property
+		Public ReadOnly Property PorcentPr_Unid() As String
+			Get
+				' Capital U, matching the PorcentPr_Unid checks in GetInfoData.
+				Return "PorcentPr_Unid"
+			End Get
+		End Property
+		Public ReadOnly Property C1_unid() As String
+			Get
+				Return "C1_unid"
+			End Get
+		End Property
+		Public ReadOnly Property C2_unid() As String
+			Get
+				Return "C2_unid"
+			End Get
+		End Property
+		Public ReadOnly Property C3_unid() As String
+			Get
+				Return "C3_unid"
+			End Get
+		End Property
+		Public ReadOnly Property C4_unid() As String
+			Get
+				Return "C4_unid"
+			End Get
+		End Property
+		Public ReadOnly Property C5_unid() As String
+			Get
+				Return "C5_unid"
+			End Get
+		End Property
+		Public ReadOnly Property C6_unid() As String
+			Get
+				Return "C6_unid"
+			End Get
+		End Property
+		Public ReadOnly Property C7_unid() As String
+			Get
+				Return "C7_unid"
+			End Get
+		End Property
+		Public ReadOnly Property C8_unid() As String
+			Get
+				Return "C8_unid"
+			End Get
+		End Property
+		Public ReadOnly Property C9_unid() As String
+			Get
+				Return "C9_unid"
+			End Get
+		End Property
+		Public ReadOnly Property C10_unid() As String
+			Get
+				Return "C10_unid"
+			End Get
+		End Property
+		Public ReadOnly Property C11_unid() As String
+			Get
+				Return "C11_unid"
+			End Get
+		End Property
+		Public ReadOnly Property C12_unid() As String
+			Get
+				Return "C12_unid"
+			End Get
+		End Property
+		Public ReadOnly Property C13_unid() As String
+			Get
+				Return "C13_unid"
+			End Get
+		End Property
+		Public ReadOnly Property C14_unid() As String
+			Get
+				Return "C14_unid"
+			End Get
+		End Property
+		Public ReadOnly Property C15_unid() As String
+			Get
+				Return "C15_unid"
+			End Get
+		End Property
+	End Class
+
+#End Region
+
+End Class

@@ -1,0 +1,7 @@
+Option Strict On
+Option Explicit On
+Imports Talledex.UAU.DAL
+
+Partial Public Class _VendaCarteiraParcela
+	
+End Class

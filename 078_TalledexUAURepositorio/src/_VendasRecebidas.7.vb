@@ -1,0 +1,916 @@
+Imports Talledex.UAU.DAL
+
+Partial Public MustInherit Class _VendasRecebidas
+    Inherits SqlClientEntity
+
+#Region " GetInfoData "
+
+    ''' <summary>
+    ''' Builds a new VendasRecebidasInfo from the current row. Columns checked with IsColumnNull
+    ''' are skipped when null, and the rest are copied unconditionally. The column name strings
+    ''' must be spelled exactly as the column and property are, including the mixed _VRec, _Vrec
+    ''' and _vrec suffixes.
+    ''' </summary>
+    Public Function GetInfoData() As VendasRecebidasInfo
+
+        ' Created before the guard, so the caller always gets an object and never Nothing. For
+        ' an empty recordset every property keeps whatever value the constructor left it.
+        Dim objInfo As New VendasRecebidasInfo()
+
+        ' The block is skipped only when EOF and BOF are both true, which in ADO means the
+        ' recordset has no rows. A cursor moved past the last row of a non-empty recordset has
+        ' EOF true but BOF false, so it still enters the block.
+        If Not (DefaultView.EOF AndAlso DefaultView.BOF) Then
+
+            ' The three key columns are copied without a null check, so the code relies on
+            ' them always being populated.
+            objInfo.Empresa_vrec = _VendasRecebidas.Empresa_vrec
+            objInfo.Num_VRec = _VendasRecebidas.Num_VRec
+            objInfo.Obra_VRec = _VendasRecebidas.Obra_VRec
+
+            ' This is the pattern for nullable columns. When the column is null, the info
+            ' property is not assigned and keeps its constructor value, so the caller cannot
+            ' tell a null column from a column holding that same value.
+            If IsColumnNull("Contrato_VRec") Then
+                SetColumnNull("Contrato_VRec")
+            Else
+                objInfo.Contrato_VRec = _VendasRecebidas.Contrato_VRec
+
+            End If
+
+            If IsColumnNull("Vendedor_VRec") Then
+                SetColumnNull("Vendedor_VRec")
+            Else
+                objInfo.Vendedor_VRec = _VendasRecebidas.Vendedor_VRec
+
+            End If
+
+            If IsColumnNull("Cliente_VRec") Then
+                SetColumnNull("Cliente_VRec")
+            Else
+                objInfo.Cliente_VRec = _VendasRecebidas.Cliente_VRec
+
+            End If
+
+            If IsColumnNull("ValorTot_VRec") Then
+                SetColumnNull("ValorTot_VRec")
+            Else
+                objInfo.ValorTot_VRec = _VendasRecebidas.ValorTot_VRec
+
+            End If
+
+            If IsColumnNull("Juros_VRec") Then
+                SetColumnNull("Juros_VRec")
+            Else
+                objInfo.Juros_VRec = _VendasRecebidas.Juros_VRec
+
+            End If
+
+            If IsColumnNull("Multa_VRec") Then
+                SetColumnNull("Multa_VRec")
+            Else
+                objInfo.Multa_VRec = _VendasRecebidas.Multa_VRec
+
+            End If
+
+            If IsColumnNull("Desconto_VRec") Then
+                SetColumnNull("Desconto_VRec")
+            Else
+                objInfo.Desconto_VRec = _VendasRecebidas.Desconto_VRec
+
+            End If
+
+            If IsColumnNull("User_VRec") Then
+                SetColumnNull("User_VRec")
+            Else
+                objInfo.User_VRec = _VendasRecebidas.User_VRec
+
+            End If
+
+            If IsColumnNull("IntExt_VRec") Then
+                SetColumnNull("IntExt_VRec")
+            Else
+                objInfo.IntExt_VRec = _VendasRecebidas.IntExt_VRec
+
+            End If
+
+            If IsColumnNull("Data_VRec") Then
+                SetColumnNull("Data_VRec")
+            Else
+                objInfo.Data_VRec = _VendasRecebidas.Data_VRec
+
+            End If
+
+            If IsColumnNull("Status_VRec") Then
+                SetColumnNull("Status_VRec")
+            Else
+                objInfo.Status_VRec = _VendasRecebidas.Status_VRec
+
+            End If
+
+            If IsColumnNull("UserStatus_VRec") Then
+                SetColumnNull("UserStatus_VRec")
+            Else
+                objInfo.UserStatus_VRec = _VendasRecebidas.UserStatus_VRec
+
+            End If
+
+            If IsColumnNull("Acrescimo_VRec") Then
+                SetColumnNull("Acrescimo_VRec")
+            Else
+                objInfo.Acrescimo_VRec = _VendasRecebidas.Acrescimo_VRec
+
+            End If
+
+            If IsColumnNull("PlanoIndexador_VRec") Then
+                SetColumnNull("PlanoIndexador_VRec")
+            Else
+                objInfo.PlanoIndexador_VRec = _VendasRecebidas.PlanoIndexador_VRec
+
+            End If
+
+            If IsColumnNull("JurContrato_VRec") Then
+                SetColumnNull("JurContrato_VRec")
+            Else
+                objInfo.JurContrato_VRec = _VendasRecebidas.JurContrato_VRec
+
+            End If
+
+            If IsColumnNull("Adiantamento_VRec") Then
+                SetColumnNull("Adiantamento_VRec")
+            Else
+                objInfo.Adiantamento_VRec = _VendasRecebidas.Adiantamento_VRec
+
+            End If
+
+            If IsColumnNull("StatusEscritura_VRec") Then
+                SetColumnNull("StatusEscritura_VRec")
+            Else
+                objInfo.StatusEscritura_VRec = _VendasRecebidas.StatusEscritura_VRec
+
+            End If
+
+            If IsColumnNull("StatusCobranca_VRec") Then
+                SetColumnNull("StatusCobranca_VRec")
+            Else
+                objInfo.StatusCobranca_VRec = _VendasRecebidas.StatusCobranca_VRec
+
+            End If
+
+            If IsColumnNull("VlrCorretagem_VRec") Then
+                SetColumnNull("VlrCorretagem_VRec")
+            Else
+                objInfo.VlrCorretagem_VRec = _VendasRecebidas.VlrCorretagem_VRec
+
+            End If
+
+            If IsColumnNull("VlrLiberarCorretor_VRec") Then
+                SetColumnNull("VlrLiberarCorretor_VRec")
+            Else
+                objInfo.VlrLiberarCorretor_VRec = _VendasRecebidas.VlrLiberarCorretor_VRec
+
+            End If
+
+            If IsColumnNull("ReajusteAnual_VRec") Then
+                SetColumnNull("ReajusteAnual_VRec")
+            Else
+                objInfo.ReajusteAnual_VRec = _VendasRecebidas.ReajusteAnual_VRec
+
+            End If
+
+            If IsColumnNull("GerarResiduo_VRec") Then
+                SetColumnNull("GerarResiduo_VRec")
+            Else
+                objInfo.GerarResiduo_VRec = _VendasRecebidas.GerarResiduo_VRec
+
+            End If
+
+            ' CarenciaAtraso_VRec and RetroagirIdx_VRec have no null check, unlike the columns
+            ' around them, so they are read even when the column is null.
+            objInfo.CarenciaAtraso_VRec = _VendasRecebidas.CarenciaAtraso_VRec
+
+            objInfo.RetroagirIdx_VRec = _VendasRecebidas.RetroagirIdx_VRec
+
+            If IsColumnNull("DataBaseResiduo_Vrec") Then
+                SetColumnNull("DataBaseResiduo_Vrec")
+            Else
+                objInfo.DataBaseResiduo_Vrec = _VendasRecebidas.DataBaseResiduo_Vrec
+
+            End If
+
+            ' CorrecaoAtr_VRec and CorrecaoProRata_VRec are also read with no null check.
+            objInfo.CorrecaoAtr_VRec = _VendasRecebidas.CorrecaoAtr_VRec
+
+            objInfo.CorrecaoProRata_VRec = _VendasRecebidas.CorrecaoProRata_VRec
+
+            If IsColumnNull("Anexos_Vrec") Then
+                SetColumnNull("Anexos_Vrec")
+            Else
+                objInfo.Anexos_Vrec = _VendasRecebidas.Anexos_Vrec
+
+            End If
+
+            If IsColumnNull("DataCessao_Vrec") Then
+                SetColumnNull("DataCessao_Vrec")
+            Else
+                objInfo.DataCessao_Vrec = _VendasRecebidas.DataCessao_Vrec
+
+            End If
+
+            If IsColumnNull("DataCancel_Vrec") Then
+                SetColumnNull("DataCancel_Vrec")
+            Else
+                objInfo.DataCancel_Vrec = _VendasRecebidas.DataCancel_Vrec
+
+            End If
+
+            If IsColumnNull("CodDvg_Vrec") Then
+                SetColumnNull("CodDvg_Vrec")
+            Else
+                objInfo.CodDvg_Vrec = _VendasRecebidas.CodDvg_Vrec
+
+            End If
+
+            If IsColumnNull("NumFin_Vrec") Then
+                SetColumnNull("NumFin_Vrec")
+            Else
+                objInfo.NumFin_Vrec = _VendasRecebidas.NumFin_Vrec
+
+            End If
+
+            ' The run from AniversarioContr_Vrec to ValProvisaoLongo_VRec is copied with no
+            ' null checks. Wrapping one of them in the null pattern changes what the caller
+            ' receives for a null column.
+            objInfo.AniversarioContr_Vrec = _VendasRecebidas.AniversarioContr_Vrec
+
+            objInfo.CobrarTaxaBol_Vrec = _VendasRecebidas.CobrarTaxaBol_Vrec
+
+            objInfo.DataCad_Vrec = _VendasRecebidas.DataCad_Vrec
+
+            objInfo.AlmoxCentral_Vrec = _VendasRecebidas.AlmoxCentral_Vrec
+
+            objInfo.ObraFiscal_Vrec = _VendasRecebidas.ObraFiscal_Vrec
+
+            objInfo.TipoVenda_VRec = _VendasRecebidas.TipoVenda_VRec
+
+            objInfo.DiaRepasse_VRec = _VendasRecebidas.DiaRepasse_VRec
+
+            objInfo.ValProvisaoCurto_Vrec = _VendasRecebidas.ValProvisaoCurto_Vrec
+
+            objInfo.ValProvisaoLongo_VRec = _VendasRecebidas.ValProvisaoLongo_VRec
+
+            If IsColumnNull("CapProvisaoCurto_Vrec") Then
+                SetColumnNull("CapProvisaoCurto_Vrec")
+            Else
+                objInfo.CapProvisaoCurto_Vrec = _VendasRecebidas.CapProvisaoCurto_Vrec
+
+            End If
+
+            If IsColumnNull("CapProvisaoLongo_Vrec") Then
+                SetColumnNull("CapProvisaoLongo_Vrec")
+            Else
+                objInfo.CapProvisaoLongo_Vrec = _VendasRecebidas.CapProvisaoLongo_Vrec
+
+            End If
+
+            ' These three flags are copied with no null check.
+            objInfo.CarenciaAtrasoCorrecao_Vrec = _VendasRecebidas.CarenciaAtrasoCorrecao_Vrec
+
+            objInfo.AntecipaCorrecao_Vrec = _VendasRecebidas.AntecipaCorrecao_Vrec
+
+            objInfo.CobrarJurosRecPosChave_Vrec = _VendasRecebidas.CobrarJurosRecPosChave_Vrec
+
+            If IsColumnNull("DataIniContrato_Vrec") Then
+                SetColumnNull("DataIniContrato_Vrec")
+            Else
+                objInfo.DataIniContrato_Vrec = _VendasRecebidas.DataIniContrato_Vrec
+
+            End If
+
+            If IsColumnNull("DataFimContrato_Vrec") Then
+                SetColumnNull("DataFimContrato_Vrec")
+            Else
+                objInfo.DataFimContrato_Vrec = _VendasRecebidas.DataFimContrato_Vrec
+
+            End If
+
+            ' TipoFianca_vrec is read unconditionally, while the fiança text, date and value
+            ' columns after it are null-checked.
+            objInfo.TipoFianca_vrec = _VendasRecebidas.TipoFianca_vrec
+
+            If IsColumnNull("Txt1Fianca_vrec") Then
+                SetColumnNull("Txt1Fianca_vrec")
+            Else
+                objInfo.Txt1Fianca_vrec = _VendasRecebidas.Txt1Fianca_vrec
+
+            End If
+
+            If IsColumnNull("Txt2Fianca_vrec") Then
+                SetColumnNull("Txt2Fianca_vrec")
+            Else
+                objInfo.Txt2Fianca_vrec = _VendasRecebidas.Txt2Fianca_vrec
+
+            End If
+
+            If IsColumnNull("Txt3Fianca_vrec") Then
+                SetColumnNull("Txt3Fianca_vrec")
+            Else
+                objInfo.Txt3Fianca_vrec = _VendasRecebidas.Txt3Fianca_vrec
+
+            End If
+
+            If IsColumnNull("DataFianca_vrec") Then
+                SetColumnNull("DataFianca_vrec")
+            Else
+                objInfo.DataFianca_vrec = _VendasRecebidas.DataFianca_vrec
+
+            End If
+
+            If IsColumnNull("ValFianca_vrec") Then
+                SetColumnNull("ValFianca_vrec")
+            Else
+                objInfo.ValFianca_vrec = _VendasRecebidas.ValFianca_vrec
+
+            End If
+
+            If IsColumnNull("NomeSegIncendio_vrec") Then
+                SetColumnNull("NomeSegIncendio_vrec")
+            Else
+                objInfo.NomeSegIncendio_vrec = _VendasRecebidas.NomeSegIncendio_vrec
+
+            End If
+
+            If IsColumnNull("ApoliceSegIncendio_vrec") Then
+                SetColumnNull("ApoliceSegIncendio_vrec")
+            Else
+                objInfo.ApoliceSegIncendio_vrec = _VendasRecebidas.ApoliceSegIncendio_vrec
+
+            End If
+
+            If IsColumnNull("ValSegIncendio_vrec") Then
+                SetColumnNull("ValSegIncendio_vrec")
+            Else
+                objInfo.ValSegIncendio_vrec = _VendasRecebidas.ValSegIncendio_vrec
+
+            End If
+
+            If IsColumnNull("DataVencSegIncendio_vrec") Then
+                SetColumnNull("DataVencSegIncendio_vrec")
+            Else
+                objInfo.DataVencSegIncendio_vrec = _VendasRecebidas.DataVencSegIncendio_vrec
+
+            End If
+
+            ' These three columns are copied with no null check, whereas
+            ' PeriodoMesReajuste_vrec below is null-checked.
+            objInfo.MultaFracionada_Vrec = _VendasRecebidas.MultaFracionada_Vrec
+
+            objInfo.AntecipaJurosLinear_vrec = _VendasRecebidas.AntecipaJurosLinear_vrec
+
+            objInfo.ValDescontoImposto_vrec = _VendasRecebidas.ValDescontoImposto_vrec
+
+            If IsColumnNull("PeriodoMesReajuste_vrec") Then
+                SetColumnNull("PeriodoMesReajuste_vrec")
+            Else
+                objInfo.PeriodoMesReajuste_vrec = _VendasRecebidas.PeriodoMesReajuste_vrec
+
+            End If
+
+            If IsColumnNull("HistLanc_vrec") Then
+                SetColumnNull("HistLanc_vrec")
+            Else
+                objInfo.HistLanc_vrec = _VendasRecebidas.HistLanc_vrec
+
+            End If
+
+            If IsColumnNull("HistLancRec_vrec") Then
+                SetColumnNull("HistLancRec_vrec")
+            Else
+                objInfo.HistLancRec_vrec = _VendasRecebidas.HistLancRec_vrec
+
+            End If
+
+            If IsColumnNull("HistLancJurosCorrecao_vrec") Then
+                SetColumnNull("HistLancJurosCorrecao_vrec")
+            Else
+                objInfo.HistLancJurosCorrecao_vrec = _VendasRecebidas.HistLancJurosCorrecao_vrec
+
+            End If
+
+            ' The five flags up to CorrecaoAtrasoPerson_vrec are copied with no null check.
+            objInfo.ZerarCorrecaoNegativa_vrec = _VendasRecebidas.ZerarCorrecaoNegativa_vrec
+
+            objInfo.JuroAtrasoMensal_vrec = _VendasRecebidas.JuroAtrasoMensal_vrec
+
+            objInfo.CorrecaoCrescente_VRec = _VendasRecebidas.CorrecaoCrescente_VRec
+
+            objInfo.SPEDPisCofins_vrec = _VendasRecebidas.SPEDPisCofins_vrec
+
+            objInfo.CorrecaoAtrasoPerson_vrec = _VendasRecebidas.CorrecaoAtrasoPerson_vrec
+
+            If IsColumnNull("ContratoCEF_vrec") Then
+                SetColumnNull("ContratoCEF_vrec")
+            Else
+                objInfo.ContratoCEF_vrec = _VendasRecebidas.ContratoCEF_vrec
+
+            End If
+
+            ' Atividade_vrec and the four provision value columns are copied with no null
+            ' check. Only the Cap provision account columns below are null-checked.
+            objInfo.Atividade_vrec = _VendasRecebidas.Atividade_vrec
+
+            objInfo.ValProvisaoCurtoBaixa_vrec = _VendasRecebidas.ValProvisaoCurtoBaixa_vrec
+
+            objInfo.ValProvisaoLongoBaixa_vrec = _VendasRecebidas.ValProvisaoLongoBaixa_vrec
+
+            objInfo.ValProvisaoCurtoCessao_vrec = _VendasRecebidas.ValProvisaoCurtoCessao_vrec
+
+            objInfo.ValProvisaoLongoCessao_vrec = _VendasRecebidas.ValProvisaoLongoCessao_vrec
+
+            If IsColumnNull("CapProvisaoCurtoBaixa_vrec") Then
+                SetColumnNull("CapProvisaoCurtoBaixa_vrec")
+            Else
+                objInfo.CapProvisaoCurtoBaixa_vrec = _VendasRecebidas.CapProvisaoCurtoBaixa_vrec
+
+            End If
+
+            If IsColumnNull("CapProvisaoLongoBaixa_vrec") Then
+                SetColumnNull("CapProvisaoLongoBaixa_vrec")
+            Else
+                objInfo.CapProvisaoLongoBaixa_vrec = _VendasRecebidas.CapProvisaoLongoBaixa_vrec
+
+            End If
+
+            If IsColumnNull("HistLancBaixaProvisao_vrec") Then
+                SetColumnNull("HistLancBaixaProvisao_vrec")
+            Else
+                objInfo.HistLancBaixaProvisao_vrec = _VendasRecebidas.HistLancBaixaProvisao_vrec
+
+            End If
+
+            ' The run up to RET_vrec is copied with no null check, whereas NumRet_vrec and
+            ' NumCsf_vrec after it are null-checked.
+            objInfo.Validador_vrec = _VendasRecebidas.Validador_vrec
+
+            objInfo.JurosAnual_vrec = _VendasRecebidas.JurosAnual_vrec
+
+            objInfo.PeriodoMesJuros_vrec = _VendasRecebidas.PeriodoMesJuros_vrec
+
+            objInfo.ValPrestServico_vrec = _VendasRecebidas.ValPrestServico_vrec
+
+            objInfo.AnteciparCorrecaoProxPer_vrec = _VendasRecebidas.AnteciparCorrecaoProxPer_vrec
+
+            objInfo.RET_vrec = _VendasRecebidas.RET_vrec
+
+            If IsColumnNull("NumRet_vrec") Then
+                SetColumnNull("NumRet_vrec")
+            Else
+                objInfo.NumRet_vrec = _VendasRecebidas.NumRet_vrec
+
+            End If
+
+            If IsColumnNull("NumCsf_vrec") Then
+                SetColumnNull("NumCsf_vrec")
+            Else
+                objInfo.NumCsf_vrec = _VendasRecebidas.NumCsf_vrec
+
+            End If
+
+            ' The last column is copied with no null check.
+            objInfo.UtilizarDescUltimaParc_vrec = _VendasRecebidas.UtilizarDescUltimaParc_vrec
+
+        End If
+
+        ' This point is reached on both paths, so an empty recordset returns the untouched
+        ' object rather than failing.
+        Return objInfo
+
+    End Function
+
+#End Region
+
+    <System.Runtime.InteropServices.ComVisible(False)> _
+    Partial Public Class Parameters
+
+        ''' <summary>
+        ''' Each property calls CriaADODBAParameter on every read, and nothing is cached in this
+        ''' class. The parameter name is the property name with an @ prefix, so the two must be
+        ''' renamed together. SmallInt holds -32768 to 32767.
+        ''' </summary>
+        Public Shared ReadOnly Property Empresa_vrec() As UAUADODB.Parameter
+            Get
+                Return UAUADODBUtil.CriaADODBAParameter("@Empresa_vrec", (SqlDbType.SmallInt), 0)
+            End Get
+        End Property
+
+        Public Shared ReadOnly Property Num_VRec() As UAUADODB.Parameter
+            Get
+                ' For fixed-width types such as int, smallint, tinyint, datetime and bit, a
+                ' size of 0 is passed, because the type already fixes the width.
+                Return UAUADODBUtil.CriaADODBAParameter("@Num_VRec", (SqlDbType.Int), 0)
+            End Get
+        End Property
+
+        Public Shared ReadOnly Property Obra_VRec() As UAUADODB.Parameter
+            Get
+                ' For VarChar the size is the maximum length, so Obra_VRec takes at most 5
+                ' characters. ObraFiscal_Vrec uses the same 5.
+                Return UAUADODBUtil.CriaADODBAParameter("@Obra_VRec", (SqlDbType.VarChar), 5)
+            End Get
+        End Property
+
+        Public Shared ReadOnly Property Contrato_VRec() As UAUADODB.Parameter
+            Get
+                Return UAUADODBUtil.CriaADODBAParameter("@Contrato_VRec", (SqlDbType.Int), 0)
+            End Get
+        End Property
+
+        Public Shared ReadOnly Property Vendedor_VRec() As UAUADODB.Parameter
+            Get
+                Return UAUADODBUtil.CriaADODBAParameter("@Vendedor_VRec", (SqlDbType.Int), 0)
+            End Get
+        End Property
+
+        Public Shared ReadOnly Property Cliente_VRec() As UAUADODB.Parameter
+            Get
+                Return UAUADODBUtil.CriaADODBAParameter("@Cliente_VRec", (SqlDbType.Int), 0)
+            End Get
+        End Property
+
+        Public Shared ReadOnly Property ValorTot_VRec() As UAUADODB.Parameter
+            Get
+                ' The money columns use UAUADODB.DataTypeEnum.adDouble instead of SqlDbType,
+                ' and they pass two numbers, 18 and 6, instead of a single size.
+                Return UAUADODBUtil.CriaADODBAParameter("@ValorTot_VRec", (UAUADODB.DataTypeEnum.adDouble), 18, 6)
+            End Get
+        End Property
+
+        Public Shared ReadOnly Property Juros_VRec() As UAUADODB.Parameter
+            Get
+                ' Juros_VRec passes 15 where every other adDouble column here passes 6. Keep
+                ' this value when copying a neighbouring line.
+                Return UAUADODBUtil.CriaADODBAParameter("@Juros_VRec", (UAUADODB.DataTypeEnum.adDouble), 18, 15)
+            End Get
+        End Property
+
+        Public Shared ReadOnly Property Multa_VRec() As UAUADODB.Parameter
+            Get
+                Return UAUADODBUtil.CriaADODBAParameter("@Multa_VRec", (UAUADODB.DataTypeEnum.adDouble), 18, 6)
+            End Get
+        End Property
+
+        Public Shared ReadOnly Property Desconto_VRec() As UAUADODB.Parameter
+            Get
+                Return UAUADODBUtil.CriaADODBAParameter("@Desconto_VRec", (UAUADODB.DataTypeEnum.adDouble), 18, 6)
+            End Get
+        End Property
+
+        Public Shared ReadOnly Property User_VRec() As UAUADODB.Parameter
+            Get
+                ' User_VRec and UserStatus_VRec both take at most 8 characters.
+                Return UAUADODBUtil.CriaADODBAParameter("@User_VRec", (SqlDbType.VarChar), 8)
+            End Get
+        End Property
+
+        Public Shared ReadOnly Property IntExt_VRec() As UAUADODB.Parameter
+            Get
+                ' IntExt_VRec takes a single character.
+                Return UAUADODBUtil.CriaADODBAParameter("@IntExt_VRec", (SqlDbType.VarChar), 1)
+            End Get
+        End Property
+
+        Public Shared ReadOnly Property Data_VRec() As UAUADODB.Parameter
+            Get
+                Return UAUADODBUtil.CriaADODBAParameter("@Data_VRec", (SqlDbType.DateTime), 0)
+            End Get
+        End Property
+
+        Public Shared ReadOnly Property Status_VRec() As UAUADODB.Parameter
+            Get
+                ' TinyInt holds 0 to 255, so Status_VRec and the other TinyInt columns cannot
+                ' carry values outside that range.
+                Return UAUADODBUtil.CriaADODBAParameter("@Status_VRec", (SqlDbType.TinyInt), 0)
+            End Get
+        End Property
+
+        Public Shared ReadOnly Property UserStatus_VRec() As UAUADODB.Parameter
+            Get
+                Return UAUADODBUtil.CriaADODBAParameter("@UserStatus_VRec", (SqlDbType.VarChar), 8)
+            End Get
+        End Property
+
+        Public Shared ReadOnly Property Acrescimo_VRec() As UAUADODB.Parameter
+            Get
+                Return UAUADODBUtil.CriaADODBAParameter("@Acrescimo_VRec", (UAUADODB.DataTypeEnum.adDouble), 18, 6)
+            End Get
+        End Property
+
+        Public Shared ReadOnly Property PlanoIndexador_VRec() As UAUADODB.Parameter
+            Get
+                Return UAUADODBUtil.CriaADODBAParameter("@PlanoIndexador_VRec", (SqlDbType.TinyInt), 0)
+            End Get
+        End Property
+
+        Public Shared ReadOnly Property JurContrato_VRec() As UAUADODB.Parameter
+            Get
+                Return UAUADODBUtil.CriaADODBAParameter("@JurContrato_VRec", (SqlDbType.TinyInt), 0)
+            End Get
+        End Property
+
+        Public Shared ReadOnly Property Adiantamento_VRec() As UAUADODB.Parameter
+            Get
+                Return UAUADODBUtil.CriaADODBAParameter("@Adiantamento_VRec", (SqlDbType.TinyInt), 0)
+            End Get
+        End Property
+
+        Public Shared ReadOnly Property StatusEscritura_VRec() As UAUADODB.Parameter
+            Get
+                ' StatusEscritura_VRec and StatusCobranca_VRec take up to 255 characters.
+                Return UAUADODBUtil.CriaADODBAParameter("@StatusEscritura_VRec", (SqlDbType.VarChar), 255)
+            End Get
+        End Property
+
+        Public Shared ReadOnly Property StatusCobranca_VRec() As UAUADODB.Parameter
+            Get
+                Return UAUADODBUtil.CriaADODBAParameter("@StatusCobranca_VRec", (SqlDbType.VarChar), 255)
+            End Get
+        End Property
+
+        Public Shared ReadOnly Property VlrCorretagem_VRec() As UAUADODB.Parameter
+            Get
+                Return UAUADODBUtil.CriaADODBAParameter("@VlrCorretagem_VRec", (UAUADODB.DataTypeEnum.adDouble), 18, 6)
+            End Get
+        End Property
+
+        Public Shared ReadOnly Property VlrLiberarCorretor_VRec() As UAUADODB.Parameter
+            Get
+                Return UAUADODBUtil.CriaADODBAParameter("@VlrLiberarCorretor_VRec", (UAUADODB.DataTypeEnum.adDouble), 18, 6)
+            End Get
+        End Property
+
+        Public Shared ReadOnly Property ReajusteAnual_VRec() As UAUADODB.Parameter
+            Get
+                Return UAUADODBUtil.CriaADODBAParameter("@ReajusteAnual_VRec", (SqlDbType.TinyInt), 0)
+            End Get
+        End Property
+
+        Public Shared ReadOnly Property GerarResiduo_VRec() As UAUADODB.Parameter
+            Get
+                Return UAUADODBUtil.CriaADODBAParameter("@GerarResiduo_VRec", (SqlDbType.TinyInt), 0)
+            End Get
+        End Property
+
+        Public Shared ReadOnly Property CarenciaAtraso_VRec() As UAUADODB.Parameter
+            Get
+                ' CarenciaAtraso_VRec and RetroagirIdx_VRec are SmallInt, not TinyInt like
+                ' most flags here, so they accept values above 255 and negative values.
+                Return UAUADODBUtil.CriaADODBAParameter("@CarenciaAtraso_VRec", (SqlDbType.SmallInt), 0)
+            End Get
+        End Property
+
+        Public Shared ReadOnly Property RetroagirIdx_VRec() As UAUADODB.Parameter
+            Get
+                Return UAUADODBUtil.CriaADODBAParameter("@RetroagirIdx_VRec", (SqlDbType.SmallInt), 0)
+            End Get
+        End Property
+
+        Public Shared ReadOnly Property DataBaseResiduo_Vrec() As UAUADODB.Parameter
+            Get
+                Return UAUADODBUtil.CriaADODBAParameter("@DataBaseResiduo_Vrec", (SqlDbType.DateTime), 0)
+            End Get
+        End Property
+
+        Public Shared ReadOnly Property CorrecaoAtr_VRec() As UAUADODB.Parameter
+            Get
+                Return UAUADODBUtil.CriaADODBAParameter("@CorrecaoAtr_VRec", (SqlDbType.TinyInt), 0)
+            End Get
+        End Property
+
+        Public Shared ReadOnly Property CorrecaoProRata_VRec() As UAUADODB.Parameter
+            Get
+                Return UAUADODBUtil.CriaADODBAParameter("@CorrecaoProRata_VRec", (SqlDbType.TinyInt), 0)
+            End Get
+        End Property
+
+        Public Shared ReadOnly Property Anexos_Vrec() As UAUADODB.Parameter
+            Get
+                ' Anexos_Vrec is a TinyInt parameter, not a text one.
+                Return UAUADODBUtil.CriaADODBAParameter("@Anexos_Vrec", (SqlDbType.TinyInt), 0)
+            End Get
+        End Property
+
+        Public Shared ReadOnly Property DataCessao_Vrec() As UAUADODB.Parameter
+            Get
+                Return UAUADODBUtil.CriaADODBAParameter("@DataCessao_Vrec", (SqlDbType.DateTime), 0)
+            End Get
+        End Property
+
+        Public Shared ReadOnly Property DataCancel_Vrec() As UAUADODB.Parameter
+            Get
+                Return UAUADODBUtil.CriaADODBAParameter("@DataCancel_Vrec", (SqlDbType.DateTime), 0)
+            End Get
+        End Property
+
+        Public Shared ReadOnly Property CodDvg_Vrec() As UAUADODB.Parameter
+            Get
+                ' CodDvg_Vrec and NumFin_Vrec are SmallInt, limited to 32767.
+                Return UAUADODBUtil.CriaADODBAParameter("@CodDvg_Vrec", (SqlDbType.SmallInt), 0)
+            End Get
+        End Property
+
+        Public Shared ReadOnly Property NumFin_Vrec() As UAUADODB.Parameter
+            Get
+                Return UAUADODBUtil.CriaADODBAParameter("@NumFin_Vrec", (SqlDbType.SmallInt), 0)
+            End Get
+        End Property
+
+        Public Shared ReadOnly Property AniversarioContr_Vrec() As UAUADODB.Parameter
+            Get
+                Return UAUADODBUtil.CriaADODBAParameter("@AniversarioContr_Vrec", (SqlDbType.TinyInt), 0)
+            End Get
+        End Property
+
+        Public Shared ReadOnly Property CobrarTaxaBol_Vrec() As UAUADODB.Parameter
+            Get
+                Return UAUADODBUtil.CriaADODBAParameter("@CobrarTaxaBol_Vrec", (SqlDbType.TinyInt), 0)
+            End Get
+        End Property
+
+        Public Shared ReadOnly Property DataCad_Vrec() As UAUADODB.Parameter
+            Get
+                Return UAUADODBUtil.CriaADODBAParameter("@DataCad_Vrec", (SqlDbType.DateTime), 0)
+            End Get
+        End Property
+
+        Public Shared ReadOnly Property AlmoxCentral_Vrec() As UAUADODB.Parameter
+            Get
+                Return UAUADODBUtil.CriaADODBAParameter("@AlmoxCentral_Vrec", (SqlDbType.TinyInt), 0)
+            End Get
+        End Property
+
+        Public Shared ReadOnly Property ObraFiscal_Vrec() As UAUADODB.Parameter
+            Get
+                ' ObraFiscal_Vrec has the same 5-character limit as Obra_VRec.
+                Return UAUADODBUtil.CriaADODBAParameter("@ObraFiscal_Vrec", (SqlDbType.VarChar), 5)
+            End Get
+        End Property
+
+        Public Shared ReadOnly Property TipoVenda_VRec() As UAUADODB.Parameter
+            Get
+                Return UAUADODBUtil.CriaADODBAParameter("@TipoVenda_VRec", (SqlDbType.TinyInt), 0)
+            End Get
+        End Property
+
+        Public Shared ReadOnly Property DiaRepasse_VRec() As UAUADODB.Parameter
+            Get
+                ' DiaRepasse_VRec is TinyInt, so the value must lie between 0 and 255.
+                Return UAUADODBUtil.CriaADODBAParameter("@DiaRepasse_VRec", (SqlDbType.TinyInt), 0)
+            End Get
+        End Property
+
+        Public Shared ReadOnly Property ValProvisaoCurto_Vrec() As UAUADODB.Parameter
+            Get
+                Return UAUADODBUtil.CriaADODBAParameter("@ValProvisaoCurto_Vrec", (UAUADODB.DataTypeEnum.adDouble), 18, 6)
+            End Get
+        End Property
+
+        Public Shared ReadOnly Property ValProvisaoLongo_VRec() As UAUADODB.Parameter
+            Get
+                Return UAUADODBUtil.CriaADODBAParameter("@ValProvisaoLongo_VRec", (UAUADODB.DataTypeEnum.adDouble), 18, 6)
+            End Get
+        End Property
+
+        Public Shared ReadOnly Property CapProvisaoCurto_Vrec() As UAUADODB.Parameter
+            Get
+                ' The provision account columns CapProvisaoCurto_Vrec and
+                ' CapProvisaoLongo_Vrec take up to 30 characters each.
+                Return UAUADODBUtil.CriaADODBAParameter("@CapProvisaoCurto_Vrec", (SqlDbType.VarChar), 30)
+            End Get
+        End Property
+
+        Public Shared ReadOnly Property CapProvisaoLongo_Vrec() As UAUADODB.Parameter
+            Get
+                Return UAUADODBUtil.CriaADODBAParameter("@CapProvisaoLongo_Vrec", (SqlDbType.VarChar), 30)
+            End Get
+        End Property
+
+        Public Shared ReadOnly Property CarenciaAtrasoCorrecao_Vrec() As UAUADODB.Parameter
+            Get
+                ' CarenciaAtrasoCorrecao_Vrec is SmallInt, matching CarenciaAtraso_VRec.
+                Return UAUADODBUtil.CriaADODBAParameter("@CarenciaAtrasoCorrecao_Vrec", (SqlDbType.SmallInt), 0)
+            End Get
+        End Property
+
+        Public Shared ReadOnly Property AntecipaCorrecao_Vrec() As UAUADODB.Parameter
+            Get
+                Return UAUADODBUtil.CriaADODBAParameter("@AntecipaCorrecao_Vrec", (SqlDbType.TinyInt), 0)
+            End Get
+        End Property
+
+        Public Shared ReadOnly Property CobrarJurosRecPosChave_Vrec() As UAUADODB.Parameter
+            Get
+                Return UAUADODBUtil.CriaADODBAParameter("@CobrarJurosRecPosChave_Vrec", (SqlDbType.TinyInt), 0)
+            End Get
+        End Property
+
+        Public Shared ReadOnly Property DataIniContrato_Vrec() As UAUADODB.Parameter
+            Get
+                Return UAUADODBUtil.CriaADODBAParameter("@DataIniContrato_Vrec", (SqlDbType.DateTime), 0)
+            End Get
+        End Property
+
+        Public Shared ReadOnly Property DataFimContrato_Vrec() As UAUADODB.Parameter
+            Get
+                Return UAUADODBUtil.CriaADODBAParameter("@DataFimContrato_Vrec", (SqlDbType.DateTime), 0)
+            End Get
+        End Property
+
+        Public Shared ReadOnly Property TipoFianca_vrec() As UAUADODB.Parameter
+            Get
+                Return UAUADODBUtil.CriaADODBAParameter("@TipoFianca_vrec", (SqlDbType.TinyInt), 0)
+            End Get
+        End Property
+
+        Public Shared ReadOnly Property Txt1Fianca_vrec() As UAUADODB.Parameter
+            Get
+                ' The three fiança text columns each take up to 150 characters.
+                Return UAUADODBUtil.CriaADODBAParameter("@Txt1Fianca_vrec", (SqlDbType.VarChar), 150)
+            End Get
+        End Property
+
+        Public Shared ReadOnly Property Txt2Fianca_vrec() As UAUADODB.Parameter
+            Get
+                Return UAUADODBUtil.CriaADODBAParameter("@Txt2Fianca_vrec", (SqlDbType.VarChar), 150)
+            End Get
+        End Property
+
+        Public Shared ReadOnly Property Txt3Fianca_vrec() As UAUADODB.Parameter
+            Get
+                Return UAUADODBUtil.CriaADODBAParameter("@Txt3Fianca_vrec", (SqlDbType.VarChar), 150)
+            End Get
+        End Property
+
+        Public Shared ReadOnly Property DataFianca_vrec() As UAUADODB.Parameter
+            Get
+                Return UAUADODBUtil.CriaADODBAParameter("@DataFianca_vrec", (SqlDbType.DateTime), 0)
+            End Get
+        End Property
+
+        Public Shared ReadOnly Property ValFianca_vrec() As UAUADODB.Parameter
+            Get
+                Return UAUADODBUtil.CriaADODBAParameter("@ValFianca_vrec", (UAUADODB.DataTypeEnum.adDouble), 18, 6)
+            End Get
+        End Property
+
+        Public Shared ReadOnly Property NomeSegIncendio_vrec() As UAUADODB.Parameter
+            Get
+                ' NomeSegIncendio_vrec takes up to 150 characters, while the policy number
+                ' below takes up to 50.
+                Return UAUADODBUtil.CriaADODBAParameter("@NomeSegIncendio_vrec", (SqlDbType.VarChar), 150)
+            End Get
+        End Property
+
+        Public Shared ReadOnly Property ApoliceSegIncendio_vrec() As UAUADODB.Parameter
+            Get
+                Return UAUADODBUtil.CriaADODBAParameter("@ApoliceSegIncendio_vrec", (SqlDbType.VarChar), 50)
+            End Get
+        End Property
+
+        Public Shared ReadOnly Property ValSegIncendio_vrec() As UAUADODB.Parameter
+            Get
+                Return UAUADODBUtil.CriaADODBAParameter("@ValSegIncendio_vrec", (UAUADODB.DataTypeEnum.adDouble), 18, 6)
+            End Get
+        End Property
+
+        Public Shared ReadOnly Property DataVencSegIncendio_vrec() As UAUADODB.Parameter
+            Get
+                Return UAUADODBUtil.CriaADODBAParameter("@DataVencSegIncendio_vrec", (SqlDbType.DateTime), 0)
+            End Get
+        End Property
+
+        Public Shared ReadOnly Property MultaFracionada_Vrec() As UAUADODB.Parameter
+            Get
+                ' MultaFracionada_Vrec and AntecipaJurosLinear_vrec are Bit, so they carry
+                ' only 0 or 1. This differs from the TinyInt flags elsewhere in this class,
+                ' which accept 0 to 255.
+                Return UAUADODBUtil.CriaADODBAParameter("@MultaFracionada_Vrec", (SqlDbType.Bit), 0)
+            End Get
+        End Property
+
+        Public Shared ReadOnly Property AntecipaJurosLinear_vrec() As UAUADODB.Parameter
+            Get
+                Return UAUADODBUtil.CriaADODBAParameter("@AntecipaJurosLinear_vrec", (SqlDbType.Bit), 0)
+            End Get
+        End Property
+
+        Public Shared ReadOnly Property ValDescontoImposto_vrec() As UAUADODB.Parameter
+            Get
+                ' ValDescontoImposto_vrec follows the same adDouble 18, 6 form as the other
+                ' money columns.
+                Return UAUADODBUtil.CriaADODBAParameter("@ValDescontoImposto_vrec", (UAUADODB.DataTypeEnum.adDouble), 18, 6)
+            End Get
+        End Property
+
+    End Class
+
+End Class
