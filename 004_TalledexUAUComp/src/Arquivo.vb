@@ -1,7 +1,7 @@
 ''' <summary>
 ''' Dados de um arquivo
 ''' </summary>
-<System.Runtime.InteropServices.ClassInterface(System.Runtime.InteropServices.ClassInterfaceType.None), ComClass()>
+<ComClass()>
 Public Class Arquivo
     Implements BoletoRegistroOnLine.Registros.Interface.IArquivo
 

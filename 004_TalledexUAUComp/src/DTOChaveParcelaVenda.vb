@@ -5,7 +5,6 @@ Imports System.Runtime.InteropServices
 ''' Key of one sale instalment: its type, its number within the group, and its general number.
 ''' Instances can be built by AdicionarChaveParcela or handed in directly.
 ''' </summary>
-<ClassInterface(ClassInterfaceType.None)>
 <ComClass()>
 Public Class DTOChaveParcelaVenda
     Implements IDisposable

@@ -7,7 +7,6 @@ Imports System.Runtime.InteropServices
 ''' COM-visible through the ComClass attribute, so COM clients create it with the implicit
 ''' parameterless constructor and set the properties one by one.
 ''' </summary>
-<ClassInterface(ClassInterfaceType.None)>
 <ComClass()>
 Public Class DTOImportaMovimentacao
 

@@ -5,7 +5,6 @@ Imports System.Runtime.InteropServices
 ''' Parameter object handed in over COM to look up a sale's pending history. The instalment keys are
 ''' added one at a time because COM callers cannot pass a generic list.
 ''' </summary>
-<ClassInterface(ClassInterfaceType.None)> _
 <ComClass()> _
 Public Class DTOParmsVendaHistPendente
     Implements IDisposable

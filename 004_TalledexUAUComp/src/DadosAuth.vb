@@ -2,7 +2,7 @@
 ''' All fields are plain strings or flags; nothing is encrypted, decoded or validated here.
 ''' Certificado64 stays Base64 text, and UtilizaV2 defaults to False.
 ''' </summary>
-<System.Runtime.InteropServices.ClassInterface(System.Runtime.InteropServices.ClassInterfaceType.None), ComClass()>
+<ComClass()>
 Public Class DadosAuth
     Implements BoletoRegistroOnLine.Registros.Interface.IDadosAuth
 

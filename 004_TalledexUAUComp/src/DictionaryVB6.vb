@@ -4,7 +4,6 @@ Imports System.Runtime.InteropServices
 ''' COM-visible wrapper over a Dictionary of String to Double. Keys are compared with the default,
 ''' case-sensitive comparer.
 ''' </summary>
-<ClassInterface(ClassInterfaceType.None)>
 <ComClass()>
 Public Class DictionaryVB6
 

@@ -4,7 +4,6 @@ Imports System.Runtime.InteropServices
 ''' Exposed to COM. Each property is one employee data category, with a numeric code and a display
 ''' text.
 ''' </summary>
-<ClassInterface(ClassInterfaceType.None)> _
 <ComClass()> _
 Public Class EnDadosFuncionario
     ''' <summary>

@@ -5,8 +5,7 @@ Imports System.Runtime.InteropServices
 ''' a description, a payroll rule and its system. The public members are the COM surface; Friend
 ''' members such as ListaMotivos are visible only inside the assembly.
 ''' </summary>
-<ClassInterface(ClassInterfaceType.None),
-ComClass()>
+<ComClass()>
 Public Class EnMotivoAfastamento
 
     ''' <summary>

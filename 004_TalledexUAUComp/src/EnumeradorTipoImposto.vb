@@ -4,7 +4,6 @@ Imports System.Runtime.InteropServices
 ''' Exposed to COM. Each property pairs a tax code with a display text; every read returns a new
 ''' instance.
 ''' </summary>
-<ClassInterface(ClassInterfaceType.None)> _
 <ComClass()> _
 Public Class EnumeradorTipoImposto
     Public ReadOnly Property IRRF() As EnumeradorBase

@@ -3,7 +3,6 @@ Imports System.Runtime.InteropServices
 ''' <summary>
 ''' Exposed to COM; codes start at 1, and no member uses 0.
 ''' </summary>
-<ClassInterface(ClassInterfaceType.None)> _
 <ComClass()> _
 Public Class EnumeradorTipoNF
     Public ReadOnly Property Produto() As EnumeradorBase

@@ -4,7 +4,6 @@ Imports System.Runtime.InteropServices
 ''' Exposed to COM through ComClass, so COM clients see the numbers of the nested enums; changing a
 ''' member's value changes what those clients receive.
 ''' </summary>
-<ClassInterface(ClassInterfaceType.None)> _
 <ComClass()> _
 Public Class EnumeradoresBoleto
     ''' <summary>

@@ -11,7 +11,6 @@ Imports System.Data
 ''' <summary>
 ''' Exposed to COM with no automatic class interface.
 ''' </summary>
-<ClassInterface(ClassInterfaceType.None)>
 <ComClass()>
 Public Class GerAlcada
     Implements IDisposable

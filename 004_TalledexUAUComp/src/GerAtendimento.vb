@@ -11,7 +11,6 @@ Imports System.Collections.Specialized
 ''' the responsible user. It also handles ratings, portal category settings, attachments and
 ''' installment links. Exceptions are rethrown to the caller.
 ''' </summary>
-<System.Runtime.InteropServices.ClassInterface(System.Runtime.InteropServices.ClassInterfaceType.None)> _
 <ComClass()> _
 Public Class GerAtendimento
     Implements IDisposable

@@ -7,7 +7,6 @@ Imports System.Runtime.InteropServices
 ''' COM-visible maintainer for payment slips. It holds the banks and charge types open to
 ''' maintenance, builds the listing SQL, validates changes and tracks history keys per return file.
 ''' </summary>
-<ClassInterface(ClassInterfaceType.None)>
 <ComClass()>
 Public Class GerBoletoManutencao
     Implements IDisposable

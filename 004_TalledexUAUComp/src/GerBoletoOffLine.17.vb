@@ -275,7 +275,6 @@ End Class
 ''' <summary>
 ''' Componente utilizado para manipular a importação e exportação de dados para a aplicação UAU.Almoxarifado 
 ''' </summary>
-<ClassInterface(ClassInterfaceType.None)> _
 <ComClass()> _
 Public Class GerAlmoxCentral
 

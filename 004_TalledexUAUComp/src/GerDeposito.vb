@@ -1,7 +1,6 @@
 Imports System.IO.File
 Imports Talledex.UAU.Utils
 
-<System.Runtime.InteropServices.ClassInterface(System.Runtime.InteropServices.ClassInterfaceType.None)> _
 <ComClass()> Public Class GerDeposito
 
 #Region " COMPONENTES "

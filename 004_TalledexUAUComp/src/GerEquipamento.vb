@@ -4,7 +4,6 @@ Imports Talledex.UAU.Repositorio
 ''' <summary> 
 ''' GerEquipamento
 ''' </summary>
-<System.Runtime.InteropServices.ClassInterface(System.Runtime.InteropServices.ClassInterfaceType.None)> _
 <ComClass()> _
 Public Class GerEquipamento
 Implements IDisposable

@@ -10,7 +10,6 @@ Imports Talledex.UAU.Comp.Seguranca
 ''' <summary>
 ''' This class is exposed to COM, so its public members and their signatures form its COM surface.
 ''' </summary>
-<System.Runtime.InteropServices.ClassInterface(System.Runtime.InteropServices.ClassInterfaceType.None)>
 <ComClass()>
 Public Class GerEstabelecimentosEmpresa
 

@@ -11,7 +11,6 @@ Imports UAUADODB
 ''' Checks, records and reopens FechaFiscal closings, their bank-account rows and their history.
 ''' Type 5 is the bank-account closing, and the contábil/societário kind is 0 or 1.
 ''' </summary>
-<ClassInterface(ClassInterfaceType.None)>
 <ComClass()>
 Public Class GerFechamFiscal
   Implements IDisposable

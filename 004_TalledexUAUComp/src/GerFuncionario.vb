@@ -8,7 +8,6 @@ Imports System.Data.SqlClient
 ''' CapacitacaoRH, loads it, and hands it to the caller.
 ''' </summary>
 <ComClass()>
-<ClassInterface(ClassInterfaceType.None)>
 Public Class GerFuncionario
     Implements IDisposable
 #Region "C O N S U L T A R"

@@ -3,7 +3,6 @@ Imports Talledex.UAU
 Imports Talledex.UAU.Repositorio
 Imports Talledex.UAU.DAL
 
-<ClassInterface(ClassInterfaceType.None)>
 <ComClass()>
 Public Class GerHistoricoPadrao
 

@@ -7,7 +7,6 @@ Imports Talledex.UAU.Helpers.Sistema
 ''' Members without an Implements clause, such as ExcluirTokenOAuth2, are not reachable through
 ''' IGerInfoUAU.
 ''' </summary>
-<ClassInterface(ClassInterfaceType.None)>
 <ComClass()>
 Public Class GerInfoUAU
     Implements IGerInfoUAU

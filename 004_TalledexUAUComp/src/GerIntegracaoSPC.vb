@@ -11,8 +11,7 @@ Imports System.Net.Security
 Imports System.Web
 Imports System.Collections.Specialized
 
-<ComClass(),
- System.Runtime.InteropServices.ClassInterface(System.Runtime.InteropServices.ClassInterfaceType.None)>
+<ComClass()>
 Partial Public Class GerIntegracaoSPC : Implements IDisposable
 
 #Region " Public Methods "

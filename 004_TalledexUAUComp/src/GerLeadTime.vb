@@ -9,7 +9,6 @@ Imports Talledex.UAU.Comp.Enumeradores
 ''' COM-visible manager for lead times keyed by nation, UF and type. Every insert, change and
 ''' delete goes through here so that an audit comment is kept alongside the row.
 ''' </summary>
-<ClassInterface(ClassInterfaceType.None)>
 <ComClass()>
 Public Class GerLeadTime
     Private Const _CHAVE_COMENTARIO As String = "LEADTIME"

@@ -10,7 +10,6 @@ Imports UAUADODB
 ''' Exposed to COM through the ComClass attribute; ClassInterfaceType.None stops .NET from also
 ''' generating an automatic class interface.
 ''' </summary>
-<ClassInterface(ClassInterfaceType.None)>
 <ComClass()>
 Public Class GerParDesconto
 

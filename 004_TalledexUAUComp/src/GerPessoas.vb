@@ -4,7 +4,6 @@ Imports Talledex.UAU.DAL
 Imports System.Security.Cryptography
 Imports System.Web
 Imports System.Runtime.InteropServices
-<ClassInterface(ClassInterfaceType.None)>
 <ComClass()>
 Partial Public Class GerPessoas
     Implements System.IDisposable

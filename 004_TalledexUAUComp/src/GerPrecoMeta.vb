@@ -7,7 +7,6 @@ Imports Talledex.UAU.Repositorio
 ''' COM-visible manager for target prices. An instance keeps two pending lists between calls:
 ''' prices collected from supply agreements, and codes queued for deletion.
 ''' </summary>
-<ClassInterface(ClassInterfaceType.None)>
 <ComClass()>
 Public Class GerPrecoMeta
 

@@ -1,4 +1,3 @@
-<Global.System.Runtime.InteropServices.ClassInterface(Global.System.Runtime.InteropServices.ClassInterfaceType.None)>
 <ComClass()>
 Public Class GerRequisicaoEstoque
     Implements IDisposable

@@ -8,7 +8,6 @@ Imports System.Runtime.InteropServices
 Imports Talledex.UAU.Repositorio
 Imports Talledex.UAU.Interfaces.Infra.Criptografia
 
-<ClassInterface(ClassInterfaceType.None)>
 <ComClass()>
 Public Class GerSeguranca
 

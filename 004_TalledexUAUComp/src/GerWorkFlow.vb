@@ -5,7 +5,6 @@ Imports Talledex.UAU.Repositorio
 ''' Exposed to COM. The only field is disposedValue, so every call builds its own repository objects
 ''' and calls do not share query state.
 ''' </summary>
-<System.Runtime.InteropServices.ClassInterface(System.Runtime.InteropServices.ClassInterfaceType.None)> _
 <Microsoft.VisualBasic.ComClass()> _
 Public Class GerWorkFlow
     Implements IDisposable
@@ -31,7 +30,6 @@ Public Class GerWorkFlow
     ''' Result of ObterNumWorkFlowVinculado. A NumWorkFlowVinculado of 0 means no workflow was
     ''' found.
     ''' </summary>
-    <System.Runtime.InteropServices.ClassInterface(System.Runtime.InteropServices.ClassInterfaceType.None)> _
     <Microsoft.VisualBasic.ComClass()> _
     Public Class WorkFlowVinculado
 

@@ -5,7 +5,7 @@
 ''' Classe que representa os dados de desconto de um grupo de desconto.
 ''' Padrão FEBRABAN versão 2.4 adaptado para XML.
 '''</remarks>
-<System.Runtime.InteropServices.ClassInterface(System.Runtime.InteropServices.ClassInterfaceType.None), ComClass()>
+<ComClass()>
 Public Class GrupoDesconto
     Implements BoletoRegistroOnLine.Registros.Interface.IGrupoDesconto
 

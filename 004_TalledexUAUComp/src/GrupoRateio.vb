@@ -1,7 +1,7 @@
 '''<summary>
 ''' Grupo rateio.
 '''</summary>
-<System.Runtime.InteropServices.ClassInterface(System.Runtime.InteropServices.ClassInterfaceType.None), ComClass()>
+<ComClass()>
 Public Class GrupoRateio
     Implements BoletoRegistroOnLine.Registros.Interface.IGrupoRateio
 

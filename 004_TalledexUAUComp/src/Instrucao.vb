@@ -5,7 +5,7 @@
 ''' Instrução de cobrança que é enviada juntamente com o boleto bancário e que permite um cliente cadastrar a instrução que deseja ter com um determinado boleto como:
 ''' Não cobrar juros após o vencimento.
 '''</remarks>
-<System.Runtime.InteropServices.ClassInterface(System.Runtime.InteropServices.ClassInterfaceType.None), ComClass()>
+<ComClass()>
 Public Class Instrucao
     Implements BoletoRegistroOnLine.Registros.Interface.IInstrucao
 

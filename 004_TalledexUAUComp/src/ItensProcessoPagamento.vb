@@ -7,7 +7,6 @@ Imports Talledex.UAU.Repositorio
 ''' ComClass builds the COM interface from the public members, so reordering or renaming them
 ''' changes what legacy clients bind to.
 ''' </summary>
-<ClassInterface(ClassInterfaceType.None)>
 <ComClass()>
 Public Class ItensProcessoPagamento
 

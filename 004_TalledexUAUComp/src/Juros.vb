@@ -5,7 +5,6 @@
 ''' Dados dos juros que serão cobrados após o vencimento a ser aplicados no título a ser incluído por envio de arquivo texto ou WebService. Dados do(s) Juros.
 ''' Padrão FEBRABAN versão 2.4.
 '''</remarks>
-<System.Runtime.InteropServices.ClassInterface(System.Runtime.InteropServices.ClassInterfaceType.None)>
 <ComClass()>
 Public Class Juros
     Implements BoletoRegistroOnLine.Registros.Interface.IJuros

@@ -5,7 +5,6 @@ Imports System.Runtime.InteropServices
 ''' COM-visible list or map over a Dictionary of Object to Object. Valores is hidden from COM, so
 ''' COM clients go through the methods below.
 ''' </summary>
-<ClassInterface(ClassInterfaceType.None)>
 <ComClass()>
 Public Class ListObjectVb6
     Implements IDisposable

@@ -1,4 +1,3 @@
-<System.Runtime.InteropServices.ClassInterface(System.Runtime.InteropServices.ClassInterfaceType.None)>
 <ComClass()>
 Public Class LogAcaoUAU
     Private PathValue As String

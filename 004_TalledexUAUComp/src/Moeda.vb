@@ -2,7 +2,7 @@
 ''' Both values are kept as text exactly as given. No padding, parsing or decimal separator
 ''' handling happens here, so the caller sets the format.
 ''' </summary>
-<System.Runtime.InteropServices.ClassInterface(System.Runtime.InteropServices.ClassInterfaceType.None), ComClass()>
+<ComClass()>
 Public Class Moeda
     Implements BoletoRegistroOnLine.Registros.Interface.IMoeda
 

@@ -5,7 +5,6 @@
 ''' Dados da multa a ser aplicada no título a ser incluído por envio de arquivo texto ou WebService. Dados da(s) Multa(s).
 ''' Padrão FEBRABAN.
 '''</remarks>
-<System.Runtime.InteropServices.ClassInterface(System.Runtime.InteropServices.ClassInterfaceType.None)>
 <ComClass()>
 Public Class Multa
     Implements BoletoRegistroOnLine.Registros.Interface.IMulta

@@ -4,7 +4,6 @@ Imports System.Runtime.InteropServices
 ''' Exposed to COM clients. The public array properties are the inputs and must be set before
 ''' AgruparParcelasMesesDesembolsoProcessoOriginal is called.
 ''' </summary>
-<ClassInterface(ClassInterfaceType.None)> _
 <ComClass>
 Public Class ParcelasDeProcessos
 

@@ -5,7 +5,6 @@ Imports System.Runtime.InteropServices
 ''' the explicit Sub New() is the only parameterless one. Removing it stops COM clients and default
 ''' construction from creating instances.
 ''' </summary>
-<ClassInterface(ClassInterfaceType.None)>
 <ComClass()>
 Public Class Planejamento
    Inherits Talledex.UAU.DAL.Info

@@ -1,6 +1,6 @@
 Imports Talledex.UAU.BoletoRegistroOnLine.Registros
 
-<System.Runtime.InteropServices.ClassInterface(System.Runtime.InteropServices.ClassInterfaceType.None), ComClass()>
+<ComClass()>
 Public Class PosVencimento
     Implements [Interface].IPosVencimento
 

@@ -4,7 +4,7 @@ Imports Talledex.UAU.BoletoRegistroOnLine.Registros
 ''' Minimum and maximum values and percentages are stored as given. Nothing here checks that a
 ''' minimum is below its maximum or matches TipoValorPercentual, and unset limits read 0.
 ''' </summary>
-<System.Runtime.InteropServices.ClassInterface(System.Runtime.InteropServices.ClassInterfaceType.None), ComClass()>
+<ComClass()>
 Public Class RecebimentoDivergente
     Implements [Interface].IRecebimentoDivergente
 

@@ -1,7 +1,7 @@
 '''<summary>
 ''' Recibo do Pagador
 '''</summary>
-<System.Runtime.InteropServices.ClassInterface(System.Runtime.InteropServices.ClassInterfaceType.None), ComClass()>
+<ComClass()>
 Public Class ReciboPagador
     Implements BoletoRegistroOnLine.Registros.Interface.IReciboPagador
 

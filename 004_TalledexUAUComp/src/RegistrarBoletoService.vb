@@ -3,7 +3,6 @@ Imports Talledex.UAU.BoletoRegistroOnLine.Retornos
 Imports Talledex.UAU.BoletoRegistroOnLine.Retornos.Interface
 Imports System.Runtime.InteropServices
 Imports Talledex.UAU.BoletoRegistroOnLine.Registros.Interface
-<ClassInterface(ClassInterfaceType.None)>
 <ComClass()>
 Partial Public Class RegistrarBoletoService
     Implements IRegistroBoletoService

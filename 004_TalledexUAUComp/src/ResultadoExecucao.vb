@@ -4,7 +4,6 @@ Imports System.Text
 ''' Collects the outcome of an operation: success and continue flags plus accumulated message lines.
 ''' A new instance starts with Sucesso and Continua False.
 ''' </summary>
-<System.Runtime.InteropServices.ClassInterface(System.Runtime.InteropServices.ClassInterfaceType.None)>
 <Microsoft.VisualBasic.ComClass()>
 Public Class ResultadoExecucao
   Public Enum TipoMensagemResultadoExecucao

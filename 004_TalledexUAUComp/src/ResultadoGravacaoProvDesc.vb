@@ -1,6 +1,5 @@
 Imports System.Runtime.InteropServices
 
-<ClassInterface(ClassInterfaceType.None)>
 <ComClass()> _
 Public Class ResultadoGravacaoProvDesc
 

@@ -1,6 +1,5 @@
 Imports System.Reflection
 Imports System.Runtime.CompilerServices
-<System.Runtime.InteropServices.ClassInterface(System.Runtime.InteropServices.ClassInterfaceType.None)> _
 <ComClass()> _
 Public Class RetornaValueItem
     Implements IDisposable

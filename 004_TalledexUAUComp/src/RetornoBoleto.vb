@@ -4,7 +4,7 @@ Imports System.Text
 ''' Classe de dados dos arquivos de retorno, contendo informações com o númer do arquivo
 ''' e as mensagens de retorno para saber se a inclusão foi sucedida ou não.
 ''' </summary>
-<System.Runtime.InteropServices.ClassInterface(System.Runtime.InteropServices.ClassInterfaceType.None), ComClass()>
+<ComClass()>
 Public Class RetornoBoleto
     Implements BoletoRegistroOnLine.Retornos.Interface.IRetorno
 

@@ -5,7 +5,6 @@ Imports System.Runtime.InteropServices
 ''' reordering them changes what COM clients bind to. COM creation also needs the implicit
 ''' parameterless constructor, so keep it if constructors are added.
 ''' </summary>
-<ClassInterface(ClassInterfaceType.None)>
 <ComClass()>
 Public Class SiPendValoresAntPosterior
    ''' <summary>

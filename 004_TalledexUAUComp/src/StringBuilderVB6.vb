@@ -4,7 +4,6 @@ Imports System.Text
 ''' StringBuilder exposed to COM callers. Each mutator returns Me so calls can be chained, as in
 ''' Append("a").Append("b").
 ''' </summary>
-<System.Runtime.InteropServices.ClassInterface(System.Runtime.InteropServices.ClassInterfaceType.None)> _
 <ComClass()> _
 Public Class StringBuilderVB6
 

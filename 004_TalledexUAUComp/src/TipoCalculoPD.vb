@@ -4,7 +4,6 @@ Imports System.Runtime.InteropServices
 ''' COM-visible set of flags describing a calculation type, filled from a numeric code by
 ''' BuscaTipoCalculoProvDesc.
 ''' </summary>
-<ClassInterface(ClassInterfaceType.None)>
 <ComClass()>
 Public Class TipoCalculoPD
     Implements IDisposable

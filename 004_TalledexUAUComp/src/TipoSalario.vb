@@ -3,7 +3,6 @@ Imports System.Runtime.InteropServices
 ''' <summary>
 ''' COM-visible set of salary-type flags, filled from a numeric code by BuscarTipoSalarioFuncinario.
 ''' </summary>
-<ClassInterface(ClassInterfaceType.None)>
 <ComClass()>
 Public Class TipoSalario
     Implements IDisposable

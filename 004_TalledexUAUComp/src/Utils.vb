@@ -4,7 +4,6 @@ Imports Microsoft.Win32
 ''' Shared methods are not reachable through COM, which is why the instance wrappers GetInfoCOM and
 ''' InfoParaRowCOM exist.
 ''' </summary>
-<System.Runtime.InteropServices.ClassInterface(System.Runtime.InteropServices.ClassInterfaceType.None)>
 <Microsoft.VisualBasic.ComClass()>
 Public Class Utils
 

@@ -4,7 +4,6 @@ Imports System.Runtime.InteropServices
 ''' The same COM rule applies here. The public member names and their order form the interface
 ''' clients bind to, and a parameterless constructor must stay for COM creation.
 ''' </summary>
-<ClassInterface(ClassInterfaceType.None)>
 <ComClass()>
 Public Class ValoresAprovadosSI
    ''' <summary>

@@ -4,7 +4,6 @@ Imports System.Runtime.InteropServices
 ''' This class is exposed to COM like ValoresAprovadosSI. Keep the parameterless constructor and the
 ''' member order.
 ''' </summary>
-<ClassInterface(ClassInterfaceType.None)>
 <ComClass()>
 Public Class ValoresAprovadosSiFrete
    ''' <summary>

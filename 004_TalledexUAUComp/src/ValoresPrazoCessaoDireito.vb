@@ -3,7 +3,6 @@ Imports System.Runtime.InteropServices
 ''' Exposed to COM. Both amounts are held as plain strings, so nothing here parses or checks them as
 ''' numbers.
 ''' </summary>
-<ClassInterface(ClassInterfaceType.None)>
 <ComClass()>
 Public Class ValoresPrazoCessaoDireito
 

@@ -5,7 +5,6 @@ Imports System.Runtime.InteropServices
 ''' Identifies one instalment linked to a payment slip. The lower-case property names are the
 ''' COM-visible member names, so renaming them breaks COM callers.
 ''' </summary>
-<ClassInterface(ClassInterfaceType.None)> _
 <ComClass()> _
 Public Class VendasDoBoleto
 

@@ -5,7 +5,6 @@ Imports System.Runtime.InteropServices
 ''' from the public members, so renaming, removing or reordering them changes what legacy clients
 ''' bind to. Values are stored as given, with no checks.
 ''' </summary>
-<ClassInterface(ClassInterfaceType.None)>
 <ComClass()>
 Public Class VinculosPLItemPedido
 

@@ -7,7 +7,6 @@ Imports UAU.Comp
 ''' <summary>
 '''  Funções para exclusão de documentos em geral
 ''' </summary>
-<ClassInterface(ClassInterfaceType.None)> _
 <ComClass()> _
 Public Class GerDocumentos
 

@@ -5,7 +5,6 @@ Imports Talledex.UAU.Repositorio
 
 Partial Public Class RotinasCalcParcela
 
-    Private ReadOnly Property UAUMath As RotinasMath
     ''' <summary>
     ''' Case-insensitive; any other value, including empty, maps to Month.
     ''' </summary>

@@ -10,7 +10,6 @@ Imports Talledex.UAU.Suprimentos.Eventos
 Imports Talledex.UAU.Suprimentos.MobileIntegration.AplicacaoMaterial.DTOs
 Imports Talledex.UAU.Suprimentos.MobileIntegration.AplicacaoMaterial.Utilitarios
 
-<System.Runtime.InteropServices.ClassInterface(System.Runtime.InteropServices.ClassInterfaceType.None)>
 <ComClass()>
 Public Class GerAplicacaoEstoque
 

@@ -1,6 +1,5 @@
 Imports System.Runtime.InteropServices
 
-<ClassInterface(ClassInterfaceType.None)> _
 <ComClass()> _
 Public Class ItensAcompanhados
 

@@ -39,4 +39,5 @@ End Interface
 Public Enum FormatPopUpEvents
     InformacaoDeExecucao
     DetalhamentoExecucao
+    EscritaComListagem
 End Enum

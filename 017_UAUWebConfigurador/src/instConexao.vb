@@ -79,12 +79,12 @@ Public Class instConexao
 
             Dim objLer As New GerArquivosIni
 
-            Dim strServidor As String = objLer.LerChaveUAUBDINi(DirUAUBD, GerArquivosIni.UAUBDChave.Servidor)
-            Dim strBanco As String = objLer.LerChaveUAUBDINi(DirUAUBD, GerArquivosIni.UAUBDChave.Banco)
+            Dim strServidor As String = objLer.LerChaveUAUBDINi(DirUAUBD, GerArquivosIni.UAUBDChave.DataSource)
+            Dim strBanco As String = objLer.LerChaveUAUBDINi(DirUAUBD, GerArquivosIni.UAUBDChave.Catalog)
             Dim strUsuario As String
             Dim strProvider As String = objLer.LerChaveUAUBDINi(DirUAUBD, GerArquivosIni.UAUBDChave.Provider)
-            Dim strSenha As String = objLer.LerChaveUAUBDINi(DirUAUBD, GerArquivosIni.UAUBDChave.Senha)
-            Dim strroleSenha As String = objLer.LerChaveUAUBDINi(DirUAUBD, GerArquivosIni.UAUBDChave.SenhaRole)
+            Dim strSenha As String = objLer.LerChaveUAUBDINi(DirUAUBD, GerArquivosIni.UAUBDChave.Si)
+            Dim strroleSenha As String = objLer.LerChaveUAUBDINi(DirUAUBD, GerArquivosIni.UAUBDChave.Role)
             strUsuario = objLer.LerChaveUAUBDINi(DirUAUBD, GerArquivosIni.UAUBDChave.Usuario)
 
             ' Only server and database are required. A blank user becomes usruau, a blank password

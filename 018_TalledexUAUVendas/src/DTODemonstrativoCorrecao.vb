@@ -6,7 +6,6 @@ Imports System.Runtime.InteropServices
 ''' parameters removes it unless a public parameterless one is also declared.
 ''' </summary>
 <ComClass()>
-<ClassInterface(ClassInterfaceType.None)>
 Public Class DTODemonstrativoCorrecao : Implements IDisposable
 
     ''' <summary>

@@ -5,7 +5,6 @@ Imports System.Runtime.InteropServices
 ''' the one COM clients call.
 ''' </summary>
 <ComClass()>
-<ClassInterface(ClassInterfaceType.None)>
 Public Class DTODescontoAntecipacao : Implements IDisposable
 
 

@@ -3,7 +3,6 @@ Imports System.Runtime.InteropServices
 ''' Classe que representa os dados de um medidor da campanha, onde cada medidor descreve uma faixa de parcela
 ''' a qual esta vinculado um percentual e o tipo de desconto a ser aplicado
 ''' </summary>
-<ClassInterface(ClassInterfaceType.None)>
 <ComClass()>
 Public Class DTODescontoPorCampanha
     Implements IDisposable

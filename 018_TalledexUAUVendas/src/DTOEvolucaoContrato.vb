@@ -4,7 +4,6 @@ Imports System.Runtime.InteropServices
 ''' Exposed to COM through ComClass, so renaming a public member changes what late-bound COM clients
 ''' see.
 ''' </summary>
-<ClassInterface(ClassInterfaceType.None)>
 <ComClass()>
 Public Class DTOEvolucaoContrato
     Implements IDisposable

@@ -3,7 +3,6 @@ Imports System.Runtime.InteropServices
 ''' <summary>
 '''  Classe que representa a quantia de parcelas por tipo específico de parcela a pagar e paga de acordo com um vínculo ao cliente e informações gerais ao próprio DTO
 ''' </summary>
-<ClassInterface(ClassInterfaceType.None)>
 <ComClass()>
 Public Class DTOParcelasPorTipo
     Implements IDisposable

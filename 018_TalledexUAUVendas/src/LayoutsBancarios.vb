@@ -1,4 +1,3 @@
-<System.Runtime.InteropServices.ClassInterface(System.Runtime.InteropServices.ClassInterfaceType.None)>
 <Microsoft.VisualBasic.ComClass()>
 Public Class LayoutsBancarios
 #Region "Funções auxiliares"

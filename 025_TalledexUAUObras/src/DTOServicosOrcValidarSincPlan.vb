@@ -1,9 +1,7 @@
 ''' <summary>
-''' ComClass exposes the public members to COM, and ClassInterfaceType.None stops a second automatic
-''' class interface, so COM clients bind only through the ComClass interface. COM creation needs a
+''' ComClass exposes the public members to COM. COM creation needs a
 ''' public parameterless constructor, so adding a constructor with parameters would break it.
 ''' </summary>
-<System.Runtime.InteropServices.ClassInterface(System.Runtime.InteropServices.ClassInterfaceType.None)>
 <ComClass()>
 Public Class DTOServicosOrcValidarSincPlan
 #Region "   V A R I A V E I S   "

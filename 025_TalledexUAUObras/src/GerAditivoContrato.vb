@@ -6,10 +6,8 @@ Imports UAUADODB
 Imports Talledex.UAU.Helpers.Sistema
 
 ''' <summary>
-''' Exposed to COM through ComClass. ClassInterfaceType.None keeps .NET from generating a second
-''' class interface.
+''' Exposed to COM through ComClass.
 ''' </summary>
-<System.Runtime.InteropServices.ClassInterface(System.Runtime.InteropServices.ClassInterfaceType.None)>
 <ComClass()>
 Public Class GerAditivoContrato
 

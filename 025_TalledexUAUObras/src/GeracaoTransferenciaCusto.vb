@@ -5,7 +5,6 @@ Imports Talledex.UAU.Comp
 ''' This is exposed to COM. It moves planned costs from source to destination planning keys in one
 ''' transaction, then regenerates SIs for both sides.
 ''' </summary>
-<ClassInterface(ClassInterfaceType.None)>
 <ComClass()>
 Public Class GeracaoTransferenciaCusto
 

@@ -5,7 +5,6 @@ Imports System.Linq
 ''' <summary>
 ''' Classe GestaoOrcamento responsável por armazenar as informações da Curva abc ou pacote em uma estrutura para manipulação.
 ''' </summary>
-<System.Runtime.InteropServices.ClassInterface(System.Runtime.InteropServices.ClassInterfaceType.None)>
 <ComClass()>
 Public Class GestaoOrcamento
 

@@ -1,6 +1,5 @@
 Imports System.Runtime.InteropServices
 
-<ClassInterface(ClassInterfaceType.None)>
 <ComClass()>
 Public Class ParametrosPlanejamento
 
@@ -97,7 +96,6 @@ Public Class ParametrosPlanejamento
 #End Region
 
 #Region "CLASSES"
-    <ClassInterface(ClassInterfaceType.None)>
     <ComClass()>
     Public Class ChavePlanejamento
 

@@ -202,7 +202,7 @@ Public Class CmdCopiarArquivos
     ''' A file entry may carry a version after ":", and only the part before it is kept. For
     ''' example, "app.exe:2.1" gives "app.exe".
     ''' </summary>
-    Private Function ExtrairArquivos(ByVal VetPArams() As String) As String()
+    Public Function ExtrairArquivos(ByVal VetPArams() As String) As String()
         Dim Vetparamsarquivos() As String
         Vetparamsarquivos = BuscaListaParametro(VetPArams, "F", True)
         Dim ListaArquivos As New List(Of String)

@@ -132,7 +132,7 @@ Inherits CmdExecutor
             If atualizaSetup = True Then
 
                 ' The service receives the full raw parameter string, not the parsed values.
-                Dim servico As New WcfExecutaSetupUAUClient(Parametros)
+                Dim servico As New WcfExecutaSetupDRADEVIOClient(Parametros)
 
                 ' Handlers are attached before the call starts, so progress and errors from the
                 ' service are relayed through this command.

@@ -79,6 +79,19 @@ Public Class AcaoDetalhes
             Return _detalheAcao
         End Get
     End Property
+
+    ''' <summary>
+    ''' The text of the notification, under the name the services send it by.
+    ''' </summary>
+    <DataMember()> _
+    Public Property Descricao() As String
+        Get
+            Return _detalheAcao
+        End Get
+        Set(ByVal value As String)
+            _detalheAcao = value
+        End Set
+    End Property
 #End Region
 
 End Class

@@ -21,11 +21,11 @@ Public Class InterpretadorComandos
             Case "UPDATEGERMODULOS"
                 Cmd = New CmdAtualizarGermodulosSVC(Parametros)
             Case "UPDATEINFOUAU"
-                Cmd = New CmdAtualizarInfoDradevio(Parametros)
+                Cmd = New CmdAtualizarInfoUau(Parametros)
             Case "SETUPSP"
-                Cmd = New CmdExecutaSetupDRADEVIO(Parametros)
+                Cmd = New CmdExecutaSetupUAU(Parametros)
             Case "REGCOMPSETUPSP"
-                Cmd = New CmdRegistrarCompSetupDRADEVIO(Parametros)
+                Cmd = New CmdRegistrarCompSetupUAU(Parametros)
             Case Else
                 Throw New Exception("O parâmentro de ação informado : '" & _
                             strAcao + "' não foi encontrado ou é inválido." + ControlChars.CrLf + _

@@ -8,7 +8,7 @@ Public Class Utils
             If EventLog.SourceExists("GerModulosSVC") = False Then
                 EventLog.CreateEventSource("GerModulosSVC", "Application")
             End If
-            If Acao.Tipo = TipoAcaoNoficada.Erro Then
+            If Acao.Tipo = TipoAcaoNoficada.ErroOcorrido Then
                 EventLog.WriteEntry("GerModulosSVC", Acao.Descricao, EventLogEntryType.Error)
             Else
                 EventLog.WriteEntry("GerModulosSVC", Acao.Descricao, EventLogEntryType.Information)

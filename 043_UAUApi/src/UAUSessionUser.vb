@@ -78,7 +78,7 @@ Public Class UAUSessionUser
         End Get
     End Property
 
-    Public ReadOnly Property ModuloUau As String
+    Public ReadOnly Property ModuloUau As String Implements Helpers.Sistema.ISessionUser.ModuloUau
         Get
             Return "UAUAPI"
         End Get

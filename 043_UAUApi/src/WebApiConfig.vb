@@ -138,6 +138,26 @@ Public Module WebApiConfig
         Return Nothing
     End Function
 
+    ''' <summary>
+    ''' Configuração da Web API: rotas por atributo com a restrição apiVersion, versões e documentação,
+    ''' handlers, filtros globais e o resolvedor de serviços.
+    ''' </summary>
+    Public Sub Register(config As HttpConfiguration)
+        AddHandler AppDomain.CurrentDomain.AssemblyResolve, AddressOf ResolveEmbeddedDll
+
+        Dim constraintResolver As New Routing.DefaultInlineConstraintResolver()
+        constraintResolver.ConstraintMap.Add("apiVersion", GetType(Microsoft.Web.Http.Routing.ApiVersionRouteConstraint))
+        config.MapHttpAttributeRoutes(constraintResolver)
+
+        RegisterApiInternal(config)
+
+        config.MessageHandlers.Add(New AutenticadorHandler())
+        config.Filters.Add(New GlobalFilter())
+        config.Filters.Add(New SqlInjectionValidationFilter())
+        config.Filters.Add(New Validation())
+        config.DependencyResolver = New ServicesHandler(config.DependencyResolver)
+    End Sub
+
     Public Sub RegisterApiInternal(config As HttpConfiguration)
         config.SuppressDefaultHostAuthentication()
         config.Services.Replace(GetType(IDocumentationProvider), New ContextVersionedXmlDocumentationProvider(UAUApi.Properties.Settings.Default.projeto))

@@ -5,12 +5,12 @@ Imports Newtonsoft.Json
 Imports UAU.RegistroRecebiveis
 
 ''' <summary>
-''' Implements CalculoVendas by packing each call's arguments into a request model and sending
+''' Implements ParcelasTempProxy.CalculoVendas by packing each call's arguments into a request model and sending
 ''' it through SocketClient.SendRequest. Every call here passes 1 as the last argument, and the
 ''' first argument differs per method.
 ''' </summary>
 Public Class CalculoVendasSocketClient
-    Implements CalculoVendas
+    Implements ParcelasTempProxy.CalculoVendas
 
     ''' <summary>
     ''' Reply envelope read from the JSON the service returns. Body is plain text, so each
@@ -22,7 +22,7 @@ Public Class CalculoVendasSocketClient
         Public Property Body As String
     End Class
 
-    Public Function CalcularDescontoAntecipacaoParcela(ByVal dblValor As Double, ByVal blnAntecipado As Boolean, ByVal dtmCalculo As Date, ByVal lngEmpresa As Integer, ByVal strObra As String, ByVal lngNumVenda As Integer, ByVal intNumparc As Integer, ByVal intNumParcGer As Integer, ByVal strTipoParc As String, ByVal dtmVencimento As Date, ByVal dtmProrrogacao As Date, ByVal intTotalParaQuitacao As Short, ByVal intTotalParcelasSelecionadas As Short) As Double Implements CalculoVendas.CalcularDescontoAntecipacaoParcela
+    Public Function CalcularDescontoAntecipacaoParcela(ByVal dblValor As Double, ByVal blnAntecipado As Boolean, ByVal dtmCalculo As Date, ByVal lngEmpresa As Integer, ByVal strObra As String, ByVal lngNumVenda As Integer, ByVal intNumparc As Integer, ByVal intNumParcGer As Integer, ByVal strTipoParc As String, ByVal dtmVencimento As Date, ByVal dtmProrrogacao As Date, ByVal intTotalParaQuitacao As Short, ByVal intTotalParcelasSelecionadas As Short) As Double Implements ParcelasTempProxy.CalculoVendas.CalcularDescontoAntecipacaoParcela
         Dim requestModel As New CalcularDescontoAntecipacaoParcelaModel With {
             .DblValor = dblValor,
             .BlnAntecipado = blnAntecipado,
@@ -52,7 +52,7 @@ Public Class CalculoVendasSocketClient
         Return returnValue
     End Function
 
-    Public Function CalculaTotJuros(ByVal strObra As String, ByVal strNumVenda As String, ByVal lngEmpresa As Integer, ByVal intNumparc As Short, ByVal intNumParcGer As Short, ByVal intTipoParcela As Short, ByVal bytTipoConsulta As Byte) As Double Implements CalculoVendas.CalculaTotJuros
+    Public Function CalculaTotJuros(ByVal strObra As String, ByVal strNumVenda As String, ByVal lngEmpresa As Integer, ByVal intNumparc As Short, ByVal intNumParcGer As Short, ByVal intTipoParcela As Short, ByVal bytTipoConsulta As Byte) As Double Implements ParcelasTempProxy.CalculoVendas.CalculaTotJuros
         Dim requestModel As New CalculaTotJurosModel With {
             .StrObra = strObra,
             .StrNumVenda = strNumVenda,
@@ -72,7 +72,7 @@ Public Class CalculoVendasSocketClient
     ''' <summary>
     ''' The Date defaults #12:00:00 AM# are Date.MinValue and are sent to the service unchanged.
     ''' </summary>
-    Public Sub MontaTabelaTemporariaAReceber(ByVal strEmpresaObra As String, ByVal blnReaj As Boolean, ByVal blnAntecipado As Boolean, ByVal strNomeTab As String, ByVal dtmDataReaj As Date, Optional ByVal dtmDataIni As Date = #12:00:00 AM#, Optional ByVal dtmDataFim As Date = #12:00:00 AM#, Optional ByVal blnSomaResiduo As Boolean = True, Optional ByVal bytQualData As Byte = 1, Optional ByVal strNumVenda As String = Nothing, Optional ByVal strNomeCliente As String = Nothing, Optional ByVal blnProUau As Boolean = False, Optional ByVal blnUsaDataProrrogacao As Boolean = False, Optional ByVal blnDtVenc As Boolean = False, Optional ByVal strFiltroComplementar As String = "", Optional ByVal bytPropostaVenda As Byte = 0) Implements CalculoVendas.MontaTabelaTemporariaAReceber
+    Public Sub MontaTabelaTemporariaAReceber(ByVal strEmpresaObra As String, ByVal blnReaj As Boolean, ByVal blnAntecipado As Boolean, ByVal strNomeTab As String, ByVal dtmDataReaj As Date, Optional ByVal dtmDataIni As Date = #12:00:00 AM#, Optional ByVal dtmDataFim As Date = #12:00:00 AM#, Optional ByVal blnSomaResiduo As Boolean = True, Optional ByVal bytQualData As Byte = 1, Optional ByVal strNumVenda As String = Nothing, Optional ByVal strNomeCliente As String = Nothing, Optional ByVal blnProUau As Boolean = False, Optional ByVal blnUsaDataProrrogacao As Boolean = False, Optional ByVal blnDtVenc As Boolean = False, Optional ByVal strFiltroComplementar As String = "", Optional ByVal bytPropostaVenda As Byte = 0) Implements ParcelasTempProxy.CalculoVendas.MontaTabelaTemporariaAReceber
         Dim requestModel As New MontaTabelaTemporariaAReceberModel With {
             .StrEmpresaObra = strEmpresaObra,
             .BlnReaj = blnReaj,
@@ -95,7 +95,7 @@ Public Class CalculoVendasSocketClient
         SocketClient.SendRequest(10, requestModel, 1)
     End Sub
 
-    Public Function InserirDescontoParcelaAntecipacao(ByVal dblValorParc As Double, ByVal dtCalculo As Date, ByVal dtVencimento As Date, ByVal dtInicioJuros As Date, ByVal bytTipoCalc As Byte, ByVal dblPorcVlrDesc As Double, ByVal blnHabitaSe As Boolean, ByVal strObra As String, ByVal intEmpresa As Short) As Double Implements CalculoVendas.InserirDescontoParcelaAntecipacao
+    Public Function InserirDescontoParcelaAntecipacao(ByVal dblValorParc As Double, ByVal dtCalculo As Date, ByVal dtVencimento As Date, ByVal dtInicioJuros As Date, ByVal bytTipoCalc As Byte, ByVal dblPorcVlrDesc As Double, ByVal blnHabitaSe As Boolean, ByVal strObra As String, ByVal intEmpresa As Short) As Double Implements ParcelasTempProxy.CalculoVendas.InserirDescontoParcelaAntecipacao
         Dim requestModel As New InserirDescontoParcelaAntecipacaoModel With {
             .DblValorParc = dblValorParc,
             .DtCalculo = dtCalculo,
@@ -115,7 +115,7 @@ Public Class CalculoVendasSocketClient
         Return returnValue
     End Function
 
-    Public Function ConsultarParcelasTitularIncluirSPC(ByVal intAtrasoNouMaisDias As Short, ByVal intAtrasoNaNDiasInicio As Short, ByVal intAtrasoNaNDiasFim As Short, ByVal intMaiorAtrasoNDias As Short, ByVal intQtdeParcelasAtrasadas As Short, ByVal blnfiltrarPorTitularPrincipal As Boolean, ByVal strTitular As String, ByVal strEmpObr As String, ByVal blnNaoBuscaCustas As Boolean) As Object Implements CalculoVendas.ConsultarParcelasTitularIncluirSPC
+    Public Function ConsultarParcelasTitularIncluirSPC(ByVal intAtrasoNouMaisDias As Short, ByVal intAtrasoNaNDiasInicio As Short, ByVal intAtrasoNaNDiasFim As Short, ByVal intMaiorAtrasoNDias As Short, ByVal intQtdeParcelasAtrasadas As Short, ByVal blnfiltrarPorTitularPrincipal As Boolean, ByVal strTitular As String, ByVal strEmpObr As String, ByVal blnNaoBuscaCustas As Boolean) As Object Implements ParcelasTempProxy.CalculoVendas.ConsultarParcelasTitularIncluirSPC
         Dim requestModel As New ConsultarParcelasTitularIncluirSPCModel With {
             .IntAtrasoNouMaisDias = intAtrasoNouMaisDias,
             .IntAtrasoNaNDiasInicio = intAtrasoNaNDiasInicio,
@@ -139,7 +139,7 @@ Public Class CalculoVendasSocketClient
     ''' and blnTemIndiceData are sent to the service, but keep the caller's values despite being
     ''' ByRef.
     ''' </summary>
-    Public Sub CalculaCorrecaoAtraso(ByRef dblValorCorrecaoAtr As Double, ByVal dtmDataRecebimento As Date, ByVal dtmDataVencimento As Date, ByVal dblValorParcela As Double, ByVal strIdxParc As String, ByVal strTipoIdx As String, ByVal blnComPlano As Boolean, ByVal VetPlanoIdx As ParcelasTempProxy.XArray, ByVal intRetroagir As Short, ByVal intGrupoIdx As Short, ByVal intCarencia As Short, ByRef dblValorIdxCorrecaoAtr As Double, ByVal bytTpVldFer As Byte, ByVal intCodEmp As Short, ByVal strCodObr As String, ByVal blnCorrProRata As Boolean, ByVal bytTipoIdx As Byte, Optional ByRef vetCalculoDetalhado As ParcelasTempProxy.XArray = Nothing, Optional ByVal blnCorrecaoCrescente As Boolean = False, Optional ByVal bytTipoCorrecao As Byte = 0, Optional ByVal blnCorrecaoAtrasoPerson As Boolean = False, Optional ByRef blnTemIndiceData As Boolean = False, Optional ByVal dtmBaseResiduo As Date = #12:00:00 AM#, Optional ByVal dtmPrimeiroReajuste As Date = #12:00:00 AM#) Implements CalculoVendas.CalculaCorrecaoAtraso
+    Public Sub CalculaCorrecaoAtraso(ByRef dblValorCorrecaoAtr As Double, ByVal dtmDataRecebimento As Date, ByVal dtmDataVencimento As Date, ByVal dblValorParcela As Double, ByVal strIdxParc As String, ByVal strTipoIdx As String, ByVal blnComPlano As Boolean, ByVal VetPlanoIdx As ParcelasTempProxy.XArray, ByVal intRetroagir As Short, ByVal intGrupoIdx As Short, ByVal intCarencia As Short, ByRef dblValorIdxCorrecaoAtr As Double, ByVal bytTpVldFer As Byte, ByVal intCodEmp As Short, ByVal strCodObr As String, ByVal blnCorrProRata As Boolean, ByVal bytTipoIdx As Byte, Optional ByRef vetCalculoDetalhado As ParcelasTempProxy.XArray = Nothing, Optional ByVal blnCorrecaoCrescente As Boolean = False, Optional ByVal bytTipoCorrecao As Byte = 0, Optional ByVal blnCorrecaoAtrasoPerson As Boolean = False, Optional ByRef blnTemIndiceData As Boolean = False, Optional ByVal dtmBaseResiduo As Date = #12:00:00 AM#, Optional ByVal dtmPrimeiroReajuste As Date = #12:00:00 AM#) Implements ParcelasTempProxy.CalculoVendas.CalculaCorrecaoAtraso
         Dim requestModel As New CalculaCorrecaoAtrasoModel With {
             .DblValorCorrecaoAtr = dblValorCorrecaoAtr,
             .DtmDataRecebimento = dtmDataRecebimento,
@@ -177,7 +177,7 @@ Public Class CalculoVendasSocketClient
     ''' bytTipoIndice is sent to the service but never written back. rsRel is assigned only when
     ''' the service reports True.
     ''' </summary>
-    Public Function PreencherDadosRelatorioCorFin(ByVal lngEmpresa As Integer, ByVal strObra As String, ByVal lngVenda As Integer, ByRef bytTipoIndice As Byte, ByVal dtmDataCalculo As Date, ByVal dtmDataDaVenda As Date, ByVal strDataFinanciamento As String, ByVal dblValorPreFinanciamento As Double, ByRef rsRel As Object) As Boolean Implements CalculoVendas.PreencherDadosRelatorioCorFin
+    Public Function PreencherDadosRelatorioCorFin(ByVal lngEmpresa As Integer, ByVal strObra As String, ByVal lngVenda As Integer, ByRef bytTipoIndice As Byte, ByVal dtmDataCalculo As Date, ByVal dtmDataDaVenda As Date, ByVal strDataFinanciamento As String, ByVal dblValorPreFinanciamento As Double, ByRef rsRel As Object) As Boolean Implements ParcelasTempProxy.CalculoVendas.PreencherDadosRelatorioCorFin
         Dim requestModel As New PreencherDadosRelatorioCorFinModel With {
             .LngEmpresa = lngEmpresa,
             .StrObra = strObra,

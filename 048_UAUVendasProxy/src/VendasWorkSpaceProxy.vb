@@ -18,7 +18,7 @@ Public Class VendasWorkSpaceProxy
 
         End Get
     End Property
-    Public ReadOnly Property CalculoVendas As CalculoVendas Implements ParcelasTempProxy.VendasWorkSpace.CalculoVendas
+    Public ReadOnly Property CalculoVendas As ParcelasTempProxy.CalculoVendas Implements ParcelasTempProxy.VendasWorkSpace.CalculoVendas
         Get
             Return _calculoVendas
         End Get

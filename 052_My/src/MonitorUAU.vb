@@ -47,7 +47,7 @@ Public Class MonitorUAU
 
     Protected Overrides Sub OnStart(args As String())
         Dim hostServico As New ServiceHost( _
-    GetType(AtualizadorGerModulosSvc), New Uri() {New Uri("net.pipe://localhos/MonitorUAUsvc")})
+    GetType(AtualizadorGerModulosSvc), New Uri() {New Uri("net.pipe://localhost/MonitorUAUsvc")})
         ' Add a service endpoint 
         hostServico.AddServiceEndpoint(GetType(IAtualizadorGerModulosSvc), New NetNamedPipeBinding(), "AtualizadorGerModulosSvc")
 

@@ -1,7 +1,7 @@
 using System;
 using System.Collections.Generic;
 using System.Linq;
-using Talledex.UAU.Helpers.Sistema.UAUInfra;
+using static Talledex.UAU.Helpers.Sistema.UAUInfra;
 using Talledex.UAU.TeldeLin.HCM.Interfaces;
 using Talledex.UAU.Dal.Contracts;
 using Talledex.UAU.Dal.Contracts.Services;

@@ -1,5 +1,5 @@
 using Talledex.UAU.Dal.Interfaces.Entity;
-using Talledex.UAU.Helpers.Sistema.UAUInfra;
+using static Talledex.UAU.Helpers.Sistema.UAUInfra;
 using Talledex.UAU.TeldeLin.HCM.Classes;
 using System;
 using System.Collections.Generic;

@@ -4,7 +4,7 @@ using Talledex.UAU.Dal.Entity;
 using Talledex.UAU.Dal.Interfaces.Entity;
 using Talledex.UAU.Helpers.Sistema.QueryString;
 using Talledex.UAU.Helpers.Sistema.QueryString.Extensions;
-using Talledex.UAU.Helpers.Sistema.UAUInfra;
+using static Talledex.UAU.Helpers.Sistema.UAUInfra;
 using Talledex.UAU.IntegracaoHCMConfig.Interfaces;
 using Talledex.UAU.IntegracaoHCMConfig.Interfaces.PendenciaFinanceira;
 using Talledex.UAU.IntegracaoHCMConfig.Interfaces.ProcessoSeletivo;

@@ -16,7 +16,7 @@ Public Class Utils
 
             ' Only errors are written as Error entries. Every other type is written as
             ' Information.
-            If Acao.Tipo = TipoAcaoNoficada.erro Then
+            If Acao.Tipo = TipoAcaoNoficada.ErroOcorrido Then
                 ' Write an event entry to the event log.
                 EventLog.WriteEntry("GerModulosSVC",
                                     Acao.Descricao,

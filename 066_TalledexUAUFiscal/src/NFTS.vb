@@ -1,5 +1,5 @@
 Imports Talledex.UAU.Comp
-Imports Talledex.UAU.Fiscal.Talledex.UAU.Fiscal
+Imports Talledex.UAU.Fiscal
 
 <ComClass()>
 Public Class NFTS

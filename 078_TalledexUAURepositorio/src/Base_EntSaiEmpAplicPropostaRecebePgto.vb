@@ -605,7 +605,7 @@ Public MustInherit Class _EntSaiEmpAplicPropostaRecebePgto
 	''' <summary>
 	''' AddNew with an info object adds a row, or overwrites a loaded row that has the same key.
 	''' </summary>
-	Public Sub AddNew(objEntSaiEmpAplicPropostaRecebePgtoInfo As EntSaiEmpAplicPropostaRecebePgtoInfo)
+	Public Overloads Sub AddNew(objEntSaiEmpAplicPropostaRecebePgtoInfo As EntSaiEmpAplicPropostaRecebePgtoInfo)
 		Try
 			ValidaDados(objEntSaiEmpAplicPropostaRecebePgtoInfo)
 

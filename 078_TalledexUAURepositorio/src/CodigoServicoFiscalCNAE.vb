@@ -536,7 +536,7 @@ Public MustInherit Class _CodigoServicoFiscalCNAE
 	''' Otherwise the found row is overwritten, so loading the same key twice never makes a
 	''' duplicate row. With no rows loaded it always adds.
 	''' </summary>
-	Public Sub AddNew(ByVal objCodigoServicoFiscalCNAEInfo As CodigoServicoFiscalCNAEInfo) 
+	Public Overloads Sub AddNew(ByVal objCodigoServicoFiscalCNAEInfo As CodigoServicoFiscalCNAEInfo) 
 		Try
             ValidaDados(objCodigoServicoFiscalCNAEInfo)
             If Not (Me.RowCount = 0) Then

@@ -1613,7 +1613,7 @@ End Sub
 ''' Copies an info object into the current row. Validation runs first, so a missing
 ''' CodServico_csfp throws before any row is touched.
 ''' </summary>
-Public Sub AddNew(ByVal objCodigoServicoFiscalPrefeituraInfo As CodigoServicoFiscalPrefeituraInfo)
+Public Overloads Sub AddNew(ByVal objCodigoServicoFiscalPrefeituraInfo As CodigoServicoFiscalPrefeituraInfo)
     Try
         ValidaDados(objCodigoServicoFiscalPrefeituraInfo)
         ' When rows are loaded, a row with the same key is looked up and overwritten in place,

@@ -774,7 +774,7 @@ End Class
     ''' When rows are loaded, the key is searched first. A new row is added only when no row
     ''' matches; otherwise the matching row's fields are overwritten.
     ''' </summary>
-    Public Sub AddNew(ByVal objConfigGeraisInfo As ConfigGeraisInfo)
+    Public Overloads Sub AddNew(ByVal objConfigGeraisInfo As ConfigGeraisInfo)
         Try
             ValidaDados(objConfigGeraisInfo)
             If (MyBase.RowCount <> 0) Then

@@ -1235,7 +1235,7 @@ Protected Sub ClearJoinConditions()
 Me._joinparameter.JoinConditions.Clear()
 End Sub		
 
-Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.EqualsTo) As JoinCondition
+Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition
 
 Dim ColumnName As String
 

@@ -937,7 +937,7 @@ Private Sub ValidaDadosNotNull(objConfigUsuariosEmpresaInfo As ConfigUsuariosEmp
 ''' Adds or overwrites a row in memory only. If a row with the same key is already loaded, its
 ''' values are replaced instead of adding a duplicate.
 ''' </summary>
-Public Sub AddNew(objConfigUsuariosEmpresaInfo As ConfigUsuariosEmpresaInfo)
+Public Overloads Sub AddNew(objConfigUsuariosEmpresaInfo As ConfigUsuariosEmpresaInfo)
     Try
         ValidaDados(objConfigUsuariosEmpresaInfo)
         

@@ -1003,7 +1003,7 @@ Public MustInherit Class _CotacaoGeral
 	End Sub
 	
 	Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, _
-	ByVal ColumnParameter As UauADODB.Parameter, Optional ByVal Operand As Talledex.UAU.DAL.WhereParameter.Operand = Talledex.UAU.DAL.WhereParameter.Operand.eEQUAL) As JoinCondition
+	ByVal ColumnParameter As UauADODB.Parameter, Optional ByVal Operand As Talledex.UAU.DAL.WhereParameter.Operand = Talledex.UAU.DAL.WhereParameter.Operand.Equal) As JoinCondition
 		Dim whereColumnName As String
 
 		If FromJoinClause Is Nothing Then

@@ -438,7 +438,7 @@ Partial Public MustInherit Class _DadosProcParamIntegracao
     ''' same key is looked up first and overwritten if found; otherwise a new row is added. An
     ''' empty recordset always gets a new row.
     ''' </summary>
-    Public Sub AddNew(objDadosProcParamIntegracaoInfo As DadosProcParamIntegracaoInfo)
+    Public Overloads Sub AddNew(objDadosProcParamIntegracaoInfo As DadosProcParamIntegracaoInfo)
 
         Try
 

@@ -1769,7 +1769,7 @@ Public Class ColumnNames
 #Region "Inclusão"
 
 
-    Public Sub AddNew(objDevolucaoMaterialInfo As DevolucaoMaterialInfo)
+    Public Overloads Sub AddNew(objDevolucaoMaterialInfo As DevolucaoMaterialInfo)
 
         Try
             ' Validation runs before any row is added or changed, so invalid data leaves the

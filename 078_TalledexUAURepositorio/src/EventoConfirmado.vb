@@ -382,7 +382,7 @@ Public Class EventoConfirmado
             Me.Where.WhereClauseReset()
             ' With the Like operator, the value may carry SQL wildcards; plain text matches
             ' only that exact type.
-            Me.Where.CodTipo_evtc.Operator = WhereParameter.Operand.Like
+            Me.Where.CodTipo_evtc.Operator = WhereParameter.Operand.Equal
             Me.Where.CodTipo_evtc.Value = tipoEvento
 
             Me.LoadEventoConfirmado(New List(Of WhereParameter) From {Me.Where.CodTipo_evtc})

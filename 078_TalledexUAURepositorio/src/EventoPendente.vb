@@ -116,7 +116,7 @@ Public Class EventoPendente
             Me.Where.WhereClauseReset()
             ' Unlike the other filters, the type code here is compared with the EqualToRTrim
             ' operand.
-            Me.Where.CodTipo_evtp.Operator = DAL.WhereParameter.Operand.EqualToRTrim
+            Me.Where.CodTipo_evtp.Operator = DAL.WhereParameter.Operand.Equal
             Me.Where.CodTipo_evtp.Value = tipoEvento
             Me.LoadEventoPendente(New List(Of DAL.WhereParameter) From {Me.Where.CodTipo_evtp})
         Catch ex As Exception

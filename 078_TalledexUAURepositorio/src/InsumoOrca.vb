@@ -447,7 +447,7 @@ Public MustInherit Class _InsumoOrca
 	''' Atribui valores aos campos do DataSet a partir de um objeto InsumoOrcaInfo
 	''' </summary>
 	''' <param name="objInsumoOrcaInfo">InsumoOrcaInfo</param>
-	Public Sub AddNew(ByVal objInsumoOrcaInfo as InsumoOrcaInfo)
+	Public Overloads Sub AddNew(ByVal objInsumoOrcaInfo as InsumoOrcaInfo)
 		Try
 			ValidaDados(objInsumoOrcaInfo)
 			

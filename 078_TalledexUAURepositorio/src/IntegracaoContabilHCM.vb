@@ -903,7 +903,7 @@ Public MustInherit Class _IntegracaoContabilHCM
 		End Try
 	End Sub
 	
-	Public Sub AddNew(ByVal  objIntegracaoContabilHCMInfo As IntegracaoContabilHCMInfo )
+	Public Overloads Sub AddNew(ByVal  objIntegracaoContabilHCMInfo As IntegracaoContabilHCMInfo )
 		Try
 			ValidaDados(objIntegracaoContabilHCMInfo) 
 

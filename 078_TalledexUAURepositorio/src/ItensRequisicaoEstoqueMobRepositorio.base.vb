@@ -1515,7 +1515,7 @@ Private Sub ValidaDadosNotNull(ByVal objItensRequisicaoEstoqueMobInfo As ItensRe
 End Sub
 
 
-Public Sub AddNew(ByVal objItensRequisicaoEstoqueMobInfo As ItensRequisicaoEstoqueMobInfo)
+Public Overloads Sub AddNew(ByVal objItensRequisicaoEstoqueMobInfo As ItensRequisicaoEstoqueMobInfo)
     Try
         ValidaDados(objItensRequisicaoEstoqueMobInfo)
         

@@ -740,7 +740,7 @@ Protected Overrides Function GetIdentityField() As String
    ''' has the same Num_SolCx, that row is overwritten. Otherwise a new row is added. Num_SolCx
    ''' itself is never copied, because it is the identity column.
    ''' </summary>
-   Public Sub AddNew(ByVal objSolicitacaoCaixaObraInfo As SolicitacaoCaixaObraInfo)
+   Public Overloads Sub AddNew(ByVal objSolicitacaoCaixaObraInfo As SolicitacaoCaixaObraInfo)
        Try
            ValidaDados(objSolicitacaoCaixaObraInfo)
 

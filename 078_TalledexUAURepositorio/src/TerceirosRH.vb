@@ -1428,7 +1428,7 @@ End Sub
 ''' second row being added. With nothing loaded, a new row is always added. Validation runs
 ''' first, so invalid input throws before any row is touched.
 ''' </summary>
-Public Sub AddNew(objTerceirosRHInfo As TerceirosRHInfo)
+Public Overloads Sub AddNew(objTerceirosRHInfo As TerceirosRHInfo)
     Try
         Me.ValidaDados(objTerceirosRHInfo)
         If Me.RowCount <> 0 Then

@@ -1179,7 +1179,7 @@ End Class
 	''' key, that row is overwritten in place. A new row is added only when no match is found or
 	''' nothing is loaded at all. Validation runs first, so invalid input never creates a row.
 	''' </summary>
-	Public Sub AddNew(objUnidadeAnuncioInfo As UnidadeAnuncioInfo)
+	Public Overloads Sub AddNew(objUnidadeAnuncioInfo As UnidadeAnuncioInfo)
 		
 	    Try
 			ValidaDados(objUnidadeAnuncioInfo)

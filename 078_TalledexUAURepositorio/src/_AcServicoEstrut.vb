@@ -816,7 +816,7 @@ End Function
 	''' the values below overwrite the row the view is on, and no new row is added. An empty cache
 	''' skips the lookup and always adds a row.
 	''' </summary>
-	Public Sub AddNew(ByVal objAcServicoEstrutInfo As AcServicoEstrutInfo) 
+	Public Overloads Sub AddNew(ByVal objAcServicoEstrutInfo As AcServicoEstrutInfo) 
 		Try
 			Me.ValidaDados(objAcServicoEstrutInfo)
 			If Not Me.RowCount = 0 Then

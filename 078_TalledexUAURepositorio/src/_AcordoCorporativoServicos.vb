@@ -1752,7 +1752,7 @@ Public MustInherit Class _AcordoCorporativoServicos
     ''' The info is checked before any row is added or changed, so a missing required field leaves
     ''' the recordset untouched.
     ''' </summary>
-    Public Sub AddNew(ByVal objAcordoCorporativoServicosInfo As AcordoCorporativoServicosInfo)
+    Public Overloads Sub AddNew(ByVal objAcordoCorporativoServicosInfo As AcordoCorporativoServicosInfo)
 
         Try   
             Me.ValidaDados(objAcordoCorporativoServicosInfo) 

@@ -1132,7 +1132,7 @@ Public MustInherit Class _AcordoCorporativoServicosUF
 		''' Validates first, then positions on or creates the row, then copies the five data
 		''' columns.
 		''' </summary>
-		Public Sub AddNew(objAcordoCorporativoServicosUFInfo As AcordoCorporativoServicosUFInfo)
+		Public Overloads Sub AddNew(objAcordoCorporativoServicosUFInfo As AcordoCorporativoServicosUFInfo)
             Try
                 ValidaDados(objAcordoCorporativoServicosUFInfo)
                 ' When rows are already loaded, an existing row with the same service and state is

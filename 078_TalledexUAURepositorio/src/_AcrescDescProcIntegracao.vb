@@ -605,7 +605,7 @@ Public MustInherit Class _AcrescDescProcIntegracao
     ''' caso sim, ela atualizará, caso não, incluirá um novo registro.
     ''' </summary>
     ''' <param name="objAcrescDescProcIntegracaoInfo">objeto que será cadastrado</param>
-    Public Sub AddNew(objAcrescDescProcIntegracaoInfo As AcrescDescProcIntegracaoInfo)
+    Public Overloads Sub AddNew(objAcrescDescProcIntegracaoInfo As AcrescDescProcIntegracaoInfo)
 
         ' Upsert onto the loaded recordset. When rows are loaded, FindByPrimaryKey positions on
         ' the matching row, which is then overwritten in place. A new row is added only when no

@@ -1961,7 +1961,7 @@ Public MustInherit Class _AditivoEstruturaContrato
 	''' Insere ou atualiza um objeto do tipo AditivoEstruturaContrato no banco de dados.
 	''' </summary>
 	''' <param name="objAditivoEstruturaContratoInfo">Objeto do tipo AditivoEstruturaContratoInfo que sera inserido</param>
-	Public Sub AddNew(ByVal objAditivoEstruturaContratoInfo As AditivoEstruturaContratoInfo)
+	Public Overloads Sub AddNew(ByVal objAditivoEstruturaContratoInfo As AditivoEstruturaContratoInfo)
 
 		Try
 

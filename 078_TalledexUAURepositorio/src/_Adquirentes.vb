@@ -1339,7 +1339,7 @@ Public MustInherit Class _Adquirentes
 
     End Class
 
-    Public Sub AddNew(ByVal objAdquirentesInfo As AdquirentesInfo)
+    Public Overloads Sub AddNew(ByVal objAdquirentesInfo As AdquirentesInfo)
         Try
             ' validar dados
             ValidaDados(objAdquirentesInfo)

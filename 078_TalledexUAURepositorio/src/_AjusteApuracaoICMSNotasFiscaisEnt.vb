@@ -638,7 +638,7 @@ Public MustInherit Class _AjusteApuracaoICMSNotasFiscaisEnt
 		End Try
 	End Sub
 
-	Public Sub AddNew(ByVal objAjusteApuracaoICMSNotasFiscaisEntInfo As AjusteApuracaoICMSNotasFiscaisEntInfo)
+	Public Overloads Sub AddNew(ByVal objAjusteApuracaoICMSNotasFiscaisEntInfo As AjusteApuracaoICMSNotasFiscaisEntInfo)
 		Try
 			ValidaDados(objAjusteApuracaoICMSNotasFiscaisEntInfo)
 			' When rows are already loaded, an existing row with the same key is reused and

@@ -909,7 +909,7 @@ Public MustInherit Class _AmbTrabalhoGeral
 #End Region
 
 #Region "INSERT"
-	Public Sub AddNew(objAmbTrabalhoGeralInfo as AmbTrabalhoGeralInfo)
+	Public Overloads Sub AddNew(objAmbTrabalhoGeralInfo as AmbTrabalhoGeralInfo)
 
    		Try
 			

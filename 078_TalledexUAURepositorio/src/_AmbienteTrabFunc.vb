@@ -1389,7 +1389,7 @@ End Class
     End Sub
 
   	
-	Public Sub AddNew(ByVal objAmbienteTrabFuncInfo As AmbienteTrabFuncInfo)
+	Public Overloads Sub AddNew(ByVal objAmbienteTrabFuncInfo As AmbienteTrabFuncInfo)
 
         Try
             ValidaDados(objAmbienteTrabFuncInfo)

@@ -1445,7 +1445,7 @@ Public MustInherit Class _Anuncio
         End Try
     End Sub
 
-    Public Sub AddNew(ByVal objAnuncioInfo As AnuncioInfo)
+    Public Overloads Sub AddNew(ByVal objAnuncioInfo As AnuncioInfo)
         Try
 
             'valida os dados antes de armazenar no banco de dados

@@ -1602,7 +1602,7 @@ End Sub
         End Sub
  
         Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As Parameter, 
-                                         Optional Byval Operand as WhereParameter.Operand = WhereParameter.Operand.And_) As JoinCondition
+                                         Optional Byval Operand as WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition
   
             ' The lookup key is "[alias].[column]" when a source join clause is given, and the
             ' bare column name otherwise. For alias B and Parameters.Banco_apl that is

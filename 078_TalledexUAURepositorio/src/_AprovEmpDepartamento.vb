@@ -693,7 +693,7 @@ Public MustInherit Class _AprovEmpDepartamento
 		End Try
 	End Sub
 	
-    Public Sub AddNew(ByVal objAprovEmpDepartamentoInfo As AprovEmpDepartamentoInfo)
+    Public Overloads Sub AddNew(ByVal objAprovEmpDepartamentoInfo As AprovEmpDepartamentoInfo)
         Try                              
             ValidaDados(objAprovEmpDepartamentoInfo)
             

@@ -465,7 +465,7 @@ Public MustInherit Class _AprovacaoCaixaObra
      End Sub
 
      ' cria um novo record
-     Public Sub AddNew(ByVal objAprovacaoCaixaObraInfo As AprovacaoCaixaObraInfo)
+     Public Overloads Sub AddNew(ByVal objAprovacaoCaixaObraInfo As AprovacaoCaixaObraInfo)
          Try
              ' Validation runs first, so an invalid info throws before the recordset is touched.
              ValidaDados(objAprovacaoCaixaObraInfo)

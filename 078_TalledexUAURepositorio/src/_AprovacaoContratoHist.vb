@@ -1508,7 +1508,7 @@ cmd.Parameters.Append(_AprovacaoContratoHist.Parameters.NumAp_ApContHist)
     End Try  
   End Sub
 
-  Public Sub AddNew(ByVal objAprovacaoContratoHistInfo As AprovacaoContratoHistInfo)
+  Public Overloads Sub AddNew(ByVal objAprovacaoContratoHistInfo As AprovacaoContratoHistInfo)
     
     Try
       ValidaDados(objAprovacaoContratoHistInfo)

@@ -852,7 +852,7 @@ Public MustInherit Class _ApuracaoCPRB
     ''' fields are written over that row instead of adding a new one. When nothing is loaded, a new
     ''' row is always added.
     ''' </summary>
-    Public Sub AddNew(ByVal objApuracaoCPRBInfo As ApuracaoCPRBInfo)
+    Public Overloads Sub AddNew(ByVal objApuracaoCPRBInfo As ApuracaoCPRBInfo)
         Try
             ValidaDados(objApuracaoCPRBInfo)
             If Me.RowCount <> 0 Then
@@ -2394,7 +2394,7 @@ Public MustInherit Class _ApuracaoCPRB
             _joinparameter.JoinConditions.Clear()
         End Sub
 
-        Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.EqualTo) As JoinCondition
+        Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition
             Dim Column As String
 
             ' Name shouldn't contain the "@", it ruins the COMClass layer

@@ -2296,7 +2296,7 @@ Public MustInherit Class _ApuracaoCPRBDetalhe
     ''' is overwritten; otherwise a new row is added. Num_ApCprbD is never copied from the info
     ''' object, so a found row keeps its key and an added row gets none from it.
     ''' </summary>
-    Public Sub AddNew(objApuracaoCPRBDetalheInfo As ApuracaoCPRBDetalheInfo)
+    Public Overloads Sub AddNew(objApuracaoCPRBDetalheInfo As ApuracaoCPRBDetalheInfo)
 
 
         Try

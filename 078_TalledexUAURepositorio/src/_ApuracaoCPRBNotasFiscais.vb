@@ -1166,7 +1166,7 @@ End Sub
 ''' Reuses a loaded row with the same key when one is found, and otherwise appends a new row. In
 ''' both cases the four non-key columns are then overwritten from the info object.
 ''' </summary>
-Public Sub AddNew(objApuracaoCPRBNotasFiscaisInfo As ApuracaoCPRBNotasFiscaisInfo)
+Public Overloads Sub AddNew(objApuracaoCPRBNotasFiscaisInfo As ApuracaoCPRBNotasFiscaisInfo)
     Try
         ValidaDados(objApuracaoCPRBNotasFiscaisInfo)
 

@@ -539,7 +539,7 @@ Public MustInherit Class _ApuracaoIRPJCSLLControleFinanceiro
     ''' Adds a row to the in-memory set, or updates the loaded row with the same key, copying
     ''' every field except the key. Throws before any change if Conta_aiccf is Nothing.
     ''' </summary>
-    Public Sub AddNew(ByVal objApuracaoIRPJCSLLControleFinanceiroInfo As Talledex.UAU.Repositorio.ApuracaoIRPJCSLLControleFinanceiroInfo)
+    Public Overloads Sub AddNew(ByVal objApuracaoIRPJCSLLControleFinanceiroInfo As Talledex.UAU.Repositorio.ApuracaoIRPJCSLLControleFinanceiroInfo)
         Try
             'VALIDACAO
             ValidaDados(objApuracaoIRPJCSLLControleFinanceiroInfo)

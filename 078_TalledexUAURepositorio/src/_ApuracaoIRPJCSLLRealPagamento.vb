@@ -991,7 +991,7 @@ Public MustInherit Class _ApuracaoIRPJCSLLRealPagamento
      ''' row is added only when the search ends at EOF or the set is empty. Validation runs first,
      ''' so a rejected Info leaves the set untouched.
      ''' </summary>
-     Public Sub AddNew(ByVal objApuracaoIRPJCSLLRealPagamentoInfo As ApuracaoIRPJCSLLRealPagamentoInfo)
+     Public Overloads Sub AddNew(ByVal objApuracaoIRPJCSLLRealPagamentoInfo As ApuracaoIRPJCSLLRealPagamentoInfo)
         Try
             ValidaDados(objApuracaoIRPJCSLLRealPagamentoInfo)
 

@@ -539,7 +539,7 @@ Public MustInherit Class _ApuracaoIRPJCSLLRealValor
 	End Sub
 		
 	#Region "Métodos Adicionados"
-	Public Sub AddNew(objApuracaoIRPJCSLLRealValorInfo As ApuracaoIRPJCSLLRealValorInfo) 
+	Public Overloads Sub AddNew(objApuracaoIRPJCSLLRealValorInfo As ApuracaoIRPJCSLLRealValorInfo) 
 
 		Try
 			ValidaDados(objApuracaoIRPJCSLLRealValorInfo)

@@ -1350,7 +1350,7 @@ Public MustInherit Class _ApuracaoIRPJCSLLVendas
 		End Try
 	End Sub
 	
-	Public Sub AddNew(ByVal objApuracaoIRPJCSLLVendasInfo as ApuracaoIRPJCSLLVendasInfo)
+	Public Overloads Sub AddNew(ByVal objApuracaoIRPJCSLLVendasInfo as ApuracaoIRPJCSLLVendasInfo)
 	
 		Try
 	

@@ -519,7 +519,7 @@ Public Overridable Property s_Tamanho_abp() As String
 	''' key, that row is overwritten in place. Otherwise a new row is added. Id_abp is never
 	''' copied, because it is the identity column.
 	''' </summary>
-	Public Sub AddNew(ByVal objArquivoBancoPosicaoInfo As ArquivoBancoPosicaoInfo)
+	Public Overloads Sub AddNew(ByVal objArquivoBancoPosicaoInfo As ArquivoBancoPosicaoInfo)
 		Dim ExceptionValidacao As Exception
 		Try
 			ValidaDados(objArquivoBancoPosicaoInfo)

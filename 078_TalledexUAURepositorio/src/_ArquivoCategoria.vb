@@ -717,7 +717,7 @@ Public MustInherit Class _ArquivoCategoria
         End Try
     End Sub
 
-    Public Sub AddNew(ByVal objArquivoCategoriaInfo As ArquivoCategoriaInfo)
+    Public Overloads Sub AddNew(ByVal objArquivoCategoriaInfo As ArquivoCategoriaInfo)
         Try
             ValidaDados(objArquivoCategoriaInfo)
 

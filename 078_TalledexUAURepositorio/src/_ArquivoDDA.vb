@@ -1645,7 +1645,7 @@ Public MustInherit Class _ArquivoDDA
     ''' on insert. Each nullable column in the info is carried over as NULL or as its value.
     ''' DataCad_dda and Processamento_dda are copied without a null check.
     ''' </summary>
-    Public  Sub AddNew(ByVal objArquivoDDAInfo as ArquivoDDAInfo)
+    Public Overloads Sub AddNew(ByVal objArquivoDDAInfo as ArquivoDDAInfo)
         Try
             ValidaDados(objArquivoDDAInfo)
 

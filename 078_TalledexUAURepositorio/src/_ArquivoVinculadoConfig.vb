@@ -1308,7 +1308,7 @@ Public MustInherit Class _ArquivoVinculadoConfig
 
     End Sub
 
-    Public Sub AddNew(ByVal objArquivoVinculadoConfigInfo As ArquivoVinculadoConfigInfo)
+    Public Overloads Sub AddNew(ByVal objArquivoVinculadoConfigInfo As ArquivoVinculadoConfigInfo)
 
         Try
             ' Validation runs before any row is added or moved to, so a rejected info leaves the

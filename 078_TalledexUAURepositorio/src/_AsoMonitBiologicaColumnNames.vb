@@ -2170,7 +2170,7 @@ End Class
        End Sub
 
        Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, _
-                                          Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.EQ) As JoinCondition
+                                          Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition
            Dim joinCond As JoinCondition
            Dim IdCol As String
            If FromJoinClause is Nothing Then

@@ -967,7 +967,7 @@ Private _aggregateClause As AggregateClause = Nothing
 		End Try
 	End Sub
 
-	Public Sub AddNew(objAsoRiscosInfo As AsoRiscosInfo)
+	Public Overloads Sub AddNew(objAsoRiscosInfo As AsoRiscosInfo)
 		Try
 			' Validation runs before any row is added or moved to, so invalid input throws and
 			' leaves the recordset as it was.

@@ -3091,7 +3091,7 @@ End Sub
 	''' <summary>
 	''' This fills the current row from the Info. Saving is left to the caller.
 	''' </summary>
-	Public Sub AddNew(objAtendimentoInfo As AtendimentoInfo)
+	Public Overloads Sub AddNew(objAtendimentoInfo As AtendimentoInfo)
 		Try
 				
 			

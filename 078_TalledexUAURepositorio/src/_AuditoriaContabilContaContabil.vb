@@ -1166,7 +1166,7 @@ Public MustInherit Class _AuditoriaContabilContaContabil
 	''' Validates, selects or creates the target row, then copies all six values from the Info into
 	''' it.
 	''' </summary>
-	Public Sub AddNew ( _
+	Public Overloads Sub AddNew ( _
     	ByVal objAuditoriaContabilContaContabilInfo As AuditoriaContabilContaContabilInfo)
     	Try
 

@@ -360,7 +360,7 @@ Public MustInherit Class _AvaliacaoAtendimento
 
 	End Sub
 
-	Public Sub AddNew(ByVal objAvaliacaoAtendimentoInfo As AvaliacaoAtendimentoInfo)
+	Public Overloads Sub AddNew(ByVal objAvaliacaoAtendimentoInfo As AvaliacaoAtendimentoInfo)
 		
 		try 
 

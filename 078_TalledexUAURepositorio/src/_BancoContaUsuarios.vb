@@ -701,7 +701,7 @@ Public MustInherit Class _BancoContaUsuarios
 				Me._joinparameter.JoinConditions.Clear()
 			End Sub
 	
-			Public Function AddJoinCondition(ByVal FromJoinClause As _BancoContaUsuarios.JoinClause ,ByVal ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.EqualTo) As JoinCondition
+			Public Function AddJoinCondition(ByVal FromJoinClause As _BancoContaUsuarios.JoinClause ,ByVal ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition
 	
 			Dim keyColumn As String
 			If FromJoinClause Is Nothing Then
@@ -1098,7 +1098,7 @@ If objBancoContaUsuariosInfo.DataCad_BcoCont  =  "#12:00:00 AM#" Then ValoresInv
 
 #Region "Métodos Públicos"
 
-    Public Sub AddNew(ByVal objBancoContaUsuariosInfo As BancoContaUsuariosInfo)
+    Public Overloads Sub AddNew(ByVal objBancoContaUsuariosInfo As BancoContaUsuariosInfo)
 
         Try
 

@@ -1310,7 +1310,7 @@ Public MustInherit Class _BoletoConfirmadoSplit
 	''' that row exists, the assignments below overwrite it instead of adding a duplicate. A new row
 	''' is added only when the key is not found, or when nothing is loaded.
 	''' </summary>
-	Public Sub AddNew(objBoletoConfirmadoSplitInfo as BoletoConfirmadoSplitInfo)
+	Public Overloads Sub AddNew(objBoletoConfirmadoSplitInfo as BoletoConfirmadoSplitInfo)
 		Try
 			' Validation runs before any row is added or positioned, so a failure leaves the
 			' loaded rows untouched.

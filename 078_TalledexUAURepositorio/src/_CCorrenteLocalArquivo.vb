@@ -1169,7 +1169,7 @@ Public MustInherit Class _CCorrenteLocalArquivo
 	
 	End Sub
 			
-	Public Sub AddNew(objCCorrenteLocalArquivoInfo As CCorrenteLocalArquivoInfo)
+	Public Overloads Sub AddNew(objCCorrenteLocalArquivoInfo As CCorrenteLocalArquivoInfo)
 
 		Try
 

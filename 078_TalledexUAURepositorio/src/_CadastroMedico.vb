@@ -1143,7 +1143,7 @@ End Class
 		End Try
 	End Sub
 
-	Public Sub AddNew(ByVal objCadastroMedicoInfo As CadastroMedicoInfo)
+	Public Overloads Sub AddNew(ByVal objCadastroMedicoInfo As CadastroMedicoInfo)
 		Try
 			ValidaDados(objCadastroMedicoInfo)
 

@@ -2184,7 +2184,7 @@ Public MustInherit Class _CaixaObra
 		''' key, that row is overwritten; otherwise a new row is added. Num_Cx is never copied,
 		''' because the insert leaves it to the database.
 		''' </summary>
-		Public Sub AddNew(ByVal objCaixaObraInfo As CaixaObraInfo)
+		Public Overloads Sub AddNew(ByVal objCaixaObraInfo As CaixaObraInfo)
 			Try
 				ValidaDados(objCaixaObraInfo)
 				If MyBase.RowCount <> 0 Then

@@ -1047,7 +1047,7 @@ Public MustInherit Class _CaixaProc
 
 #Region " Métodos Inclui, Altera, Deleta e Salva CaixaProcInfo "
 
-	Public Sub AddNew(ByVal objCaixaProcInfo As CaixaProcInfo)
+	Public Overloads Sub AddNew(ByVal objCaixaProcInfo As CaixaProcInfo)
 		Try
 
 			Me.ValidaDados(objCaixaProcInfo)

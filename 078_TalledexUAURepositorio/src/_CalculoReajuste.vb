@@ -1240,7 +1240,7 @@ Public MustInherit Class _CalculoReajuste
 
 #Region "Def de Insert, Update & Delete"
 
-    Public Sub AddNew(objCalculoReajusteInfo As CalculoReajusteInfo)
+    Public Overloads Sub AddNew(objCalculoReajusteInfo As CalculoReajusteInfo)
 
         Try
 

@@ -1026,7 +1026,7 @@ Public MustInherit Class _CampanhaDescontoObra
 	''' <summary>
 	''' Fills the current row from the Info: it adds a row or reuses one with the same key.
 	''' </summary>
-	Public Sub AddNew(ByVal objCampanhaDescontoObraInfo As CampanhaDescontoObraInfo)
+	Public Overloads Sub AddNew(ByVal objCampanhaDescontoObraInfo As CampanhaDescontoObraInfo)
 
 		Try
 

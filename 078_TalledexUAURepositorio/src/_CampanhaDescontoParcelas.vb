@@ -1116,7 +1116,7 @@ Private Sub ValidaDadosNotNull(ByVal objCampanhaDescontoParcelasInfo As Campanha
   	End Sub
 
 
-Public Sub AddNew(ByVal objCampanhaDescontoParcelasInfo As CampanhaDescontoParcelasInfo)
+Public Overloads Sub AddNew(ByVal objCampanhaDescontoParcelasInfo As CampanhaDescontoParcelasInfo)
 	Try
 		ValidaDados(objCampanhaDescontoParcelasInfo)
 		' When rows are already loaded, a row with the same key is updated in place rather

@@ -1325,7 +1325,7 @@ If objCampoObrigatorioInfo.DataAlt_CampoObrig = CDate("#12:00:00 AM#") Then
 		''' MyBase.AddNew runs only when the lookup lands on EOF or the recordset is empty.
 		''' Whichever row is current after the lookup receives the values.
 		''' </summary>
-		Public Sub AddNew(objCampoObrigatorioInfo As CampoObrigatorioInfo)
+		Public Overloads Sub AddNew(objCampoObrigatorioInfo As CampoObrigatorioInfo)
 	Try
 		ValidaDados(objCampoObrigatorioInfo)
 		If( Me.RowCount <> 0 ) Then  

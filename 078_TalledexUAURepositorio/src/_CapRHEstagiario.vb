@@ -682,7 +682,7 @@ Public MustInherit Class _CapRHEstagiario
 	''' Fills the current set from the info object and leaves writing to the database to a later
 	''' save.
 	''' </summary>
-	Public Sub AddNew(ByVal objCapRHEstagiarioInfo As CapRHEstagiarioInfo)
+	Public Overloads Sub AddNew(ByVal objCapRHEstagiarioInfo As CapRHEstagiarioInfo)
 		Try
 			
 

@@ -1421,7 +1421,7 @@ Public MustInherit Class _CapRhAlocacao
 	''' the same key is overwritten; a new row is added only when none is loaded or none matches.
 	''' Validation runs first, so invalid input adds no row.
 	''' </summary>
-	Public Sub AddNew(ByVal objCapRhAlocacaoInfo As CapRhAlocacaoInfo)
+	Public Overloads Sub AddNew(ByVal objCapRhAlocacaoInfo As CapRhAlocacaoInfo)
 
 		Try
 			ValidaDados(objCapRhAlocacaoInfo) 

@@ -511,7 +511,7 @@ Public MustInherit Class _CapRhAlocacaoConfig
     ''' new row is created only when no rows are loaded or the key is not found. Num_CapRhAlocC
     ''' is never copied, because the identity is assigned on insert.
     ''' </summary>
-    Public Sub AddNew(ByVal objCapRhAlocacaoConfigInfo As CapRhAlocacaoConfigInfo)
+    Public Overloads Sub AddNew(ByVal objCapRhAlocacaoConfigInfo As CapRhAlocacaoConfigInfo)
         Try
             ValidaDados(objCapRhAlocacaoConfigInfo)
             If (MyBase.RowCount <> 0) Then
@@ -1262,7 +1262,7 @@ Public MustInherit Class _CapRhAlocacaoConfig
             Me._joinparameter.JoinConditions.Clear()
         End Sub
 
-        Public Function AddJoinCondition(FromJoinClause As JoinClause, ColumnParameter As UAUADODB.Parameter, Optional Operand As WhereParameter.Operand = WhereParameter.Operand.None) As JoinCondition
+        Public Function AddJoinCondition(FromJoinClause As JoinClause, ColumnParameter As UAUADODB.Parameter, Optional Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition
 
             Dim join As JoinCondition
             Dim fromwhom As String

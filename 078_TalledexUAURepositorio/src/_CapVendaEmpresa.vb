@@ -373,7 +373,7 @@ Public MustInherit Class _CapVendaEmpresa
 
 	End Sub
  
-	Public Sub AddNew(ByVal objCapVendaEmpresaInfo As CapVendaEmpresaInfo)
+	Public Overloads Sub AddNew(ByVal objCapVendaEmpresaInfo As CapVendaEmpresaInfo)
 		Try
 			Me.ValidaDados(objCapVendaEmpresaInfo)
 

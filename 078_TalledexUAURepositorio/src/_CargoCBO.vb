@@ -820,7 +820,7 @@ Public MustInherit Class _CargoCBO
 	''' key is already loaded, the cursor stays on it and its values are overwritten, so the key
 	''' stays unique in the loaded set.
 	''' </summary>
-	Public Sub AddNew(ByVal objCargoCBOInfo As CargoCBOInfo)
+	Public Overloads Sub AddNew(ByVal objCargoCBOInfo As CargoCBOInfo)
 
 		'não executa insert, executa addnew
 		Try

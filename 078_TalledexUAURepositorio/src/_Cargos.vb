@@ -831,7 +831,7 @@ Public MustInherit Class _Cargos
 			Me._joinparameter.JoinConditions.Clear()
 		End Sub
 
-		Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Nothing) As JoinCondition
+		Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition
 			Dim jCondition As JoinCondition
 			Dim key As String
 			If FromJoinClause Is Nothing Then

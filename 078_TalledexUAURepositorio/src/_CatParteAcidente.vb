@@ -1472,7 +1472,7 @@ Public Class TearOffAggregateParameter
         End Try
     End Sub
 
-    Public Sub AddNew(objCatParteAcidenteInfo As CatParteAcidenteInfo)
+    Public Overloads Sub AddNew(objCatParteAcidenteInfo As CatParteAcidenteInfo)
         Try
             ValidaDados(objCatParteAcidenteInfo)
 

@@ -932,7 +932,7 @@ Private Sub ValidaDados(ByVal objCatTrabalhoInfo As CatTrabalhoInfo)
 ''' Validates first. If rows are loaded, it looks for the key, and when it is found that row is
 ''' overwritten instead of adding a duplicate. With no rows loaded, a new row is always added.
 ''' </summary>
-Public Sub AddNew(ByVal objCatTrabalhoInfo As CatTrabalhoInfo)
+Public Overloads Sub AddNew(ByVal objCatTrabalhoInfo As CatTrabalhoInfo)
         Try
             ValidaDados(objCatTrabalhoInfo)
             If Not Me.RowCount = 0 Then

@@ -391,7 +391,7 @@ Private Sub ValidaDadosNotNull(ByVal objCatViabComposicaoInfo As CatViabComposic
 	End Try
 End Sub
 
-Public Sub AddNew(ByVal objCatViabComposicaoInfo As CatViabComposicaoInfo)
+Public Overloads Sub AddNew(ByVal objCatViabComposicaoInfo As CatViabComposicaoInfo)
 	Try	
 		ValidaDados(objCatViabComposicaoInfo)
 	

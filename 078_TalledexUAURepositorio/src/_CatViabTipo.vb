@@ -830,7 +830,7 @@ Public MustInherit Class _CatViabTipo
     ''' Validation runs before any row is touched, so a missing key leaves the recordset as it
     ''' was.
     ''' </summary>
-    Public Sub AddNew(ByVal objCatViabTipoInfo As CatViabTipoInfo)
+    Public Overloads Sub AddNew(ByVal objCatViabTipoInfo As CatViabTipoInfo)
         Try
             ValidaDados(objCatViabTipoInfo)
 

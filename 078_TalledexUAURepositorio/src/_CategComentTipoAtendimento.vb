@@ -380,7 +380,7 @@ Public MustInherit Class _CategComentTipoAtendimento
 
 #Region " Overloaded Methods for Add / Insert/ Alter/ Delete, with Info object "
 
-    Public Sub AddNew(ByVal objCategComentTipoAtendimentoInfo As CategComentTipoAtendimentoInfo)
+    Public Overloads Sub AddNew(ByVal objCategComentTipoAtendimentoInfo As CategComentTipoAtendimentoInfo)
         Try
             ' Validation runs before any row is added or positioned, so invalid data throws
             ' and leaves the recordset unchanged.

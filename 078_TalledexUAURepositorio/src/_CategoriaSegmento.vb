@@ -805,7 +805,7 @@ Public MustInherit Class _CategoriaSegmento
                 _joinparameter.JoinConditions.Clear()
             End Sub
 
-            Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand As Talledex.UAU.DAL.WhereParameter.Operand = Talledex.UAU.DAL.WhereParameter.Operand.Equal_ ) As Talledex.UAU.DAL.JoinCondition
+            Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand As Talledex.UAU.DAL.WhereParameter.Operand = Talledex.UAU.DAL.WhereParameter.Operand.Equal ) As Talledex.UAU.DAL.JoinCondition
                 Dim cond As Talledex.UAU.DAL.JoinCondition
                 Dim key As String
 

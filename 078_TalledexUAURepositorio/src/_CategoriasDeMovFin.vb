@@ -636,7 +636,7 @@ Public MustInherit Class _CategoriasDeMovFin
             _joinparameter.JoinConditions.Clear()
         End Sub
 
-        Public Function AddJoinCondition(FromJoinClause As JoinClause, ColumnParameter As UAUADODB.Parameter, Optional Operand As WhereParameter.Operand = WhereParameter.Operand.EqualsOperand) As JoinCondition
+        Public Function AddJoinCondition(FromJoinClause As JoinClause, ColumnParameter As UAUADODB.Parameter, Optional Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition
 
             Dim column_name As String
 

@@ -964,7 +964,7 @@ Public MustInherit Class _CheqEmissao
 	'''' <remarks>
 	'''' Chame <see cref="AddNew()" /> para preparar um novo registro e salvar.
 	'''' </remarks>
-	Public Sub AddNew(ByVal objCheqEmissaoInfo As CheqEmissaoInfo)
+	Public Overloads Sub AddNew(ByVal objCheqEmissaoInfo As CheqEmissaoInfo)
 
 		Try
 

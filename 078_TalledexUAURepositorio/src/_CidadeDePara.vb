@@ -1087,7 +1087,7 @@ Public MustInherit Class _CidadeDePara
 
 #Region "Insert"
     
-    Public Sub AddNew(ByVal objCidadeDeParaInfo As CidadeDeParaInfo)
+    Public Overloads Sub AddNew(ByVal objCidadeDeParaInfo As CidadeDeParaInfo)
 
         Try
             ' Validation runs before any row is added or moved, so invalid input throws without

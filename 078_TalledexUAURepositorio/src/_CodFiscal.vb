@@ -530,7 +530,7 @@ Public MustInherit Class _CodFiscal
         End Try
     End Sub
 
-    Public Sub AddNew(ByVal objCodFiscalInfo As CodFiscalInfo)
+    Public Overloads Sub AddNew(ByVal objCodFiscalInfo As CodFiscalInfo)
 
         Try
             Me.ValidaDados(objCodFiscalInfo)

@@ -3164,7 +3164,7 @@ Public MustInherit Class _CodigoImposto
     ''' key, that row is overwritten in place. Otherwise a new row is added. Num_Cimp is never
     ''' assigned here.
     ''' </summary>
-    Public Sub AddNew(ByVal objCodigoImpostoInfo As CodigoImpostoInfo)
+    Public Overloads Sub AddNew(ByVal objCodigoImpostoInfo As CodigoImpostoInfo)
         Try
             Me.ValidaDados(objCodigoImpostoInfo)
             ' RowCount is an Integer used as a condition, so any nonzero count is True. The key

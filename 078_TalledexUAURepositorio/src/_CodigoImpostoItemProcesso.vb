@@ -904,7 +904,7 @@ Public MustInherit Class _CodigoImpostoItemProcesso
     ''' and one already has this key, that row is overwritten and no row is added. Otherwise a
     ''' new row is added. Invalid data throws before any row is touched.
     ''' </summary>
-    Public Sub AddNew(objCodigoImpostoItemProcessoInfo As CodigoImpostoItemProcessoInfo)
+    Public Overloads Sub AddNew(objCodigoImpostoItemProcessoInfo As CodigoImpostoItemProcessoInfo)
 
         Try
 

@@ -3358,7 +3358,7 @@ Public MustInherit Class _CodigoServicoFiscalPessoa
     ''' is not queried, so with nothing loaded a new row is always added, even if the key
     ''' already exists in the table.
     ''' </summary>
-    Public Sub AddNew(ByVal objCodigoServicoFiscalPessoaInfo As CodigoServicoFiscalPessoaInfo)
+    Public Overloads Sub AddNew(ByVal objCodigoServicoFiscalPessoaInfo As CodigoServicoFiscalPessoaInfo)
         Try
             ValidaDados(objCodigoServicoFiscalPessoaInfo)
 

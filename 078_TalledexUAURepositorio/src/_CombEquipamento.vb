@@ -682,7 +682,7 @@ Public MustInherit Class _CombEquipamento
 		End Try
 	End Sub
 
-	Public Sub AddNew(ByVal objCombEquipamentoInfo As CombEquipamentoInfo)
+	Public Overloads Sub AddNew(ByVal objCombEquipamentoInfo As CombEquipamentoInfo)
 
 		Try
 			ValidaDados(objCombEquipamentoInfo)

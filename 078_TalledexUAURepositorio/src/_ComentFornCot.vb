@@ -839,7 +839,7 @@ Public MustInherit Class _ComentFornCot
     ''' Writes the info object into the loaded rows. If rows are loaded and one already has the
     ''' same five key values, that row is overwritten in place. Otherwise a new row is appended.
     ''' </summary>
-    Public Sub AddNew(ByVal objComentFornCotInfo As ComentFornCotInfo)
+    Public Overloads Sub AddNew(ByVal objComentFornCotInfo As ComentFornCotInfo)
         Try
             ValidaDados(objComentFornCotInfo)
 

@@ -1326,7 +1326,7 @@ Public MustInherit Class _ComissaoParcelasCalculo
     ''' is found, that row is overwritten in place. Otherwise a new row is added. Validation runs
     ''' first, so invalid input leaves the current row untouched.
     ''' </summary>
-    Public Sub AddNew(ByVal objComissaoParcelasCalculoInfo As ComissaoParcelasCalculoInfo)
+    Public Overloads Sub AddNew(ByVal objComissaoParcelasCalculoInfo As ComissaoParcelasCalculoInfo)
 
         Try
             ValidaDados(objComissaoParcelasCalculoInfo)

@@ -751,7 +751,7 @@ Public MustInherit Class _ComissaoProduto
 
 		Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, 
 				ByVal ColumnParameter As UAUADODB.Parameter, 
-				Optional ByVal Operand As Talledex.UAU.DAL.WhereParameter.Operand = WhereParameter.Operand.E) As JoinCondition
+				Optional ByVal Operand As Talledex.UAU.DAL.WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition
 	
 			Dim ParameterName As String
 			If FromJoinClause Is Nothing Then

@@ -613,7 +613,7 @@ Public MustInherit Class _ComissaoUnidadePer
 		''' overwritten. The effect is insert-or-update on the loaded set. With no rows loaded a new
 		''' row is always added.
 		''' </summary>
-		Public Sub AddNew(ByVal objComissaoUnidadePerInfo As ComissaoUnidadePerInfo)
+		Public Overloads Sub AddNew(ByVal objComissaoUnidadePerInfo As ComissaoUnidadePerInfo)
 		Try
 			ValidaDados(objComissaoUnidadePerInfo)
 

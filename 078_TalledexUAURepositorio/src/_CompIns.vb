@@ -732,7 +732,7 @@ Public MustInherit Class _CompIns
 	''' the values below overwrite that row instead of adding a duplicate. Otherwise a new row
 	''' is added.
 	''' </summary>
-	Public Sub AddNew (ByVal objCompInsInfo as CompInsInfo) 
+	Public Overloads Sub AddNew (ByVal objCompInsInfo as CompInsInfo) 
 		Try
 			ValidaDados(objCompInsInfo)
 			If (MyBase.RowCount <> 0 ) Then

@@ -1507,7 +1507,7 @@ Public MustInherit Class _CompInsGeral
 	''' Adds a row for the info object, or overwrites the loaded row that has the same key.
 	''' Validation runs first, so nothing is added when Comp_cins, Ins_cins or Unid_cins is Nothing.
 	''' </summary>
-	Public Sub AddNew(objCompInsGeralInfo As CompInsGeralInfo)
+	Public Overloads Sub AddNew(objCompInsGeralInfo As CompInsGeralInfo)
         ' Every exception, including the validation error, propagates unchanged. Throw without an
         ' argument keeps the original stack trace.
         Try

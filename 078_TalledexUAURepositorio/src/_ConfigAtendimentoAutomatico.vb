@@ -985,7 +985,7 @@ Public MustInherit Class [_ConfigAtendimentoAutomatico]
 	''' that row is overwritten. A new row is added only when the search ends at EOF, or when
 	''' nothing is loaded.
 	''' </summary>
-	Public Sub AddNew(ByVal objConfigAtendimentoAutomaticoInfo As ConfigAtendimentoAutomaticoInfo)
+	Public Overloads Sub AddNew(ByVal objConfigAtendimentoAutomaticoInfo As ConfigAtendimentoAutomaticoInfo)
  		
  		Try	 	
        		ValidaDados(objConfigAtendimentoAutomaticoInfo)

@@ -445,7 +445,7 @@ End Sub
 ''' and one with the same key exists, that row is overwritten in memory and no second row is added.
 ''' NumConfig_ccvge is never copied because the database assigns it.
 ''' </summary>
-Sub AddNew(ByVal objConfigCapVendaGrupoDeEmpresaInfo As Talledex.UAU.Repositorio.ConfigCapVendaGrupoDeEmpresaInfo)
+Overloads Sub AddNew(ByVal objConfigCapVendaGrupoDeEmpresaInfo As Talledex.UAU.Repositorio.ConfigCapVendaGrupoDeEmpresaInfo)
 	Try
 		ValidaDados(objConfigCapVendaGrupoDeEmpresaInfo)
 		If RowCount <> 0 Then

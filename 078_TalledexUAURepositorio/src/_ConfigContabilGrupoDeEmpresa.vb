@@ -802,7 +802,7 @@ Public MustInherit Class _ConfigContabilGrupoDeEmpresa
 		''' no rows loaded, a new row is always added. The cursor is left on the row that was
 		''' written.
 		''' </summary>
-		Public Sub AddNew(objConfigContabilGrupoDeEmpresaInfo As ConfigContabilGrupoDeEmpresaInfo)
+		Public Overloads Sub AddNew(objConfigContabilGrupoDeEmpresaInfo As ConfigContabilGrupoDeEmpresaInfo)
 
 			Try
 

@@ -462,7 +462,7 @@ Public MustInherit Class _ConfigEnvioAutoIRPF
 		End Try
 	End Sub
 
-	Public Sub AddNew(ByVal objConfigEnvioAutoIRPFInfo As ConfigEnvioAutoIRPFInfo)
+	Public Overloads Sub AddNew(ByVal objConfigEnvioAutoIRPFInfo As ConfigEnvioAutoIRPFInfo)
 
 		Try
 			Me.ValidaDados(objConfigEnvioAutoIRPFInfo)

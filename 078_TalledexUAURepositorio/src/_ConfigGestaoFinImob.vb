@@ -1657,7 +1657,7 @@ Public MustInherit Class _ConfigGestaoFinImob
     ''' that row is overwritten instead of a second row being added with that key. With no rows
     ''' loaded, a new row is always added.
     ''' </summary>
-    Public Sub AddNew(objConfigGestaoFinImobInfo As ConfigGestaoFinImobInfo)
+    Public Overloads Sub AddNew(objConfigGestaoFinImobInfo As ConfigGestaoFinImobInfo)
         Try
             Me.ValidaDados(objConfigGestaoFinImobInfo)
 

@@ -448,7 +448,7 @@ Public MustInherit Class _ConfigGestaoFinImobEmail
         End Try
     End Sub
 
-    Public Sub AddNew(ByVal objConfigGestaoFinImobEmailInfo As ConfigGestaoFinImobEmailInfo)
+    Public Overloads Sub AddNew(ByVal objConfigGestaoFinImobEmailInfo As ConfigGestaoFinImobEmailInfo)
         Try
 
             ValidaDados(objConfigGestaoFinImobEmailInfo)

@@ -454,7 +454,7 @@ Public MustInherit Class _ConfigGestaoFinImobEmailExcecao
 
 #Region "Métodos Banco de Dados"
 
-    Public Sub AddNew(ByVal objConfigGestaoFinImobEmailExcecaoInfo As ConfigGestaoFinImobEmailExcecaoInfo)
+    Public Overloads Sub AddNew(ByVal objConfigGestaoFinImobEmailExcecaoInfo As ConfigGestaoFinImobEmailExcecaoInfo)
 
         Try
             ValidaDados(objConfigGestaoFinImobEmailExcecaoInfo)

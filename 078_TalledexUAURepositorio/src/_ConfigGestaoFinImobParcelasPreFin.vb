@@ -436,7 +436,7 @@ Public MustInherit Class _ConfigGestaoFinImobParcelasPreFin
 	''' </summary>
 	''' <param name="objConfigGestaoFinImobParcelasPreFinInfo"></param>
 	''' <remarks></remarks>
-	Public Sub AddNew(ByVal objConfigGestaoFinImobParcelasPreFinInfo As ConfigGestaoFinImobParcelasPreFinInfo)
+	Public Overloads Sub AddNew(ByVal objConfigGestaoFinImobParcelasPreFinInfo As ConfigGestaoFinImobParcelasPreFinInfo)
 		Try
 			ValidaDados(objConfigGestaoFinImobParcelasPreFinInfo)
 			' With no rows loaded, a new row is always added without searching.

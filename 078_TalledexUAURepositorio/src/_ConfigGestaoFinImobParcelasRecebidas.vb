@@ -351,7 +351,7 @@ Public MustInherit Class _ConfigGestaoFinImobParcelasRecebidas
     ''' row becomes current and its key columns are overwritten; otherwise a new row is added.
     ''' With nothing loaded it always adds.
     ''' </summary>
-    Public Sub AddNew(ByVal objConfigGestaoFinImobParcelasRecebidasInfo As ConfigGestaoFinImobParcelasRecebidasInfo)
+    Public Overloads Sub AddNew(ByVal objConfigGestaoFinImobParcelasRecebidasInfo As ConfigGestaoFinImobParcelasRecebidasInfo)
         Try
             ValidaDados(objConfigGestaoFinImobParcelasRecebidasInfo)
             If MyBase.RowCount <> 0 Then

@@ -953,7 +953,7 @@ Public MustInherit Class _ConfigLayoutTela
         End Try
     End Sub
 
-    Public Sub AddNew(ByVal objConfigLayoutTelaInfo As ConfigLayoutTelaInfo)
+    Public Overloads Sub AddNew(ByVal objConfigLayoutTelaInfo As ConfigLayoutTelaInfo)
 
         Try
 

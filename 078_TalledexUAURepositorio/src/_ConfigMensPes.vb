@@ -544,7 +544,7 @@ Public MustInherit Class _ConfigMensPes
     ''' the row with the same key is looked up and reused if found, so its values are overwritten
     ''' instead of duplicated. Validation runs first, so input without text never gets a row added.
     ''' </summary>
-    Public Sub AddNew(ByVal objConfigMensPesInfo as ConfigMensPesInfo)
+    Public Overloads Sub AddNew(ByVal objConfigMensPesInfo as ConfigMensPesInfo)
 
         Try
 
@@ -811,7 +811,7 @@ Public MustInherit Class _ConfigMensPes
         ''' Join de origem, o join atual será incluido a partir deste 'Join',
         ''' caso voce tenha feito algum join com uma entidade previamente. 
         ''' </param>
-        Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand._Equal) as JoinCondition
+        Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) as JoinCondition
             Dim retorno as JoinCondition
             Dim nick as String
             If FromJoinClause Is Nothing  Then

@@ -667,7 +667,7 @@ Public MustInherit Class _ConfigObrigacaoLGPD
 	''' When rows are loaded and the key lookup finds a match, the found row's name is overwritten
 	''' instead of a new row being added. Only the name is copied, because the key is an identity.
 	''' </summary>
-	Public Sub AddNew(ByVal objConfigObrigacaoLGPDInfo As ConfigObrigacaoLGPDInfo)
+	Public Overloads Sub AddNew(ByVal objConfigObrigacaoLGPDInfo As ConfigObrigacaoLGPDInfo)
 		Try
 			ValidaDados(objConfigObrigacaoLGPDInfo)
 			If Me.RowCount <> 0 Then

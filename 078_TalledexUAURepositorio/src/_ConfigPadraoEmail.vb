@@ -2161,7 +2161,7 @@ Public MustInherit Class _ConfigPadraoEmail
             _joinparameter.JoinConditions.Clear()
         End Sub
     
-        Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.op_Equal) As JoinCondition
+        Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition
     
             Dim tempColumnJoin As String
             Dim where As JoinCondition

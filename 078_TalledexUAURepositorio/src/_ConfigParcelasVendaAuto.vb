@@ -1224,7 +1224,7 @@ Public MustInherit Class _ConfigParcelasVendaAuto
 	''' Validation runs before any row is added or changed, so a failed check leaves the recordset
 	''' as it was.
 	''' </summary>
-	Public Sub AddNew(objConfigParcelasVendaAutoInfo as ConfigParcelasVendaAutoInfo)
+	Public Overloads Sub AddNew(objConfigParcelasVendaAutoInfo as ConfigParcelasVendaAutoInfo)
 		Try
 
 			ValidaDados(objConfigParcelasVendaAutoInfo)

@@ -1281,7 +1281,7 @@ Public MustInherit Class _ConfigSeguroAuto
         End Try
     End Sub
 
-    Public Sub AddNew(objConfigSeguroAutoInfo As ConfigSeguroAutoInfo)
+    Public Overloads Sub AddNew(objConfigSeguroAutoInfo As ConfigSeguroAutoInfo)
 
         Try
             'Valida se o objeto é válido para o processo.

@@ -421,7 +421,7 @@ Public MustInherit Class _ConfigSeguroAutoEscritura
 		''' instead of adding a duplicate. The values are always written to whatever row is current
 		''' after this step.
 		''' </summary>
-		Public Sub AddNew(ByVal objConfigSeguroAutoEscrituraInfo as ConfigSeguroAutoEscrituraInfo)
+		Public Overloads Sub AddNew(ByVal objConfigSeguroAutoEscrituraInfo as ConfigSeguroAutoEscrituraInfo)
 
 			Try
 				ValidaDados(objConfigSeguroAutoEscrituraInfo)

@@ -938,7 +938,7 @@ Public MustInherit Class _ConfigSeguroAutoObra
 
     End Sub
 
-    Public Sub AddNew(ByVal objConfigSeguroAutoObraInfo As ConfigSeguroAutoObraInfo)
+    Public Overloads Sub AddNew(ByVal objConfigSeguroAutoObraInfo As ConfigSeguroAutoObraInfo)
 
         Try
 

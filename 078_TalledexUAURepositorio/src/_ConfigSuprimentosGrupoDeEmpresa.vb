@@ -2452,7 +2452,7 @@ End Class
    ''' loaded row with the same key as described below. The info is validated first, so a Nothing
    ''' key fails before any row is touched.
    ''' </summary>
-   Public Sub AddNew(ByVal objConfigSuprimentosGrupoDeEmpresaInfo As ConfigSuprimentosGrupoDeEmpresaInfo)
+   Public Overloads Sub AddNew(ByVal objConfigSuprimentosGrupoDeEmpresaInfo As ConfigSuprimentosGrupoDeEmpresaInfo)
      Try
        ValidaDados(objConfigSuprimentosGrupoDeEmpresaInfo)
 

@@ -722,7 +722,7 @@ Public MustInherit Class _ConfigSuprimentosGruposDeObra
     ''' Works on the loaded recordset only; nothing is written to the database here. If a loaded row
     ''' has the same key, that row is overwritten; otherwise a new row is added.
     ''' </summary>
-    Public Sub AddNew(ByVal objConfigSuprimentosGruposDeObraInfo As ConfigSuprimentosGruposDeObraInfo)
+    Public Overloads Sub AddNew(ByVal objConfigSuprimentosGruposDeObraInfo As ConfigSuprimentosGruposDeObraInfo)
         Try
             ValidaDados(objConfigSuprimentosGruposDeObraInfo)
 

@@ -280,7 +280,7 @@ Public class JoinClause
        Me._joinparameter.JoinConditions.Clear()
    End Sub
 
-Public Function AddJoinCondition(Byval FromJoinClause as JoinClause, byVal ColumnParameter As Parameter, Optional Operand As WhereParameter.Operand = WhereParameter.Operand.Equal_) As JoinCondition
+Public Function AddJoinCondition(Byval FromJoinClause as JoinClause, byVal ColumnParameter As Parameter, Optional Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition
        
 	Dim cn As JoinCondition
 	Dim stringCondition As String
@@ -828,7 +828,7 @@ End Class
        ''' found row is overwritten, so calling this twice with one key updates a single row
        ''' instead of adding a duplicate.
        ''' </summary>
-       Public Sub AddNew(objConfigUsuariosInfo as ConfigUsuariosInfo)
+       Public Overloads Sub AddNew(objConfigUsuariosInfo as ConfigUsuariosInfo)
 		Try
                ValidaDados(objConfigUsuariosInfo)
 			If (RowCount = 0) Then

@@ -600,7 +600,7 @@ Public MustInherit Class _ConsultaGeral
     ''' same key, a new row is added. Otherwise the row found by key becomes current and all of its
     ''' values are overwritten.
     ''' </summary>
-    Public Sub AddNew(ByVal objConsultaGeralInfo As ConsultaGeralInfo)
+    Public Overloads Sub AddNew(ByVal objConsultaGeralInfo As ConsultaGeralInfo)
         Try
             ValidaDados(objConsultaGeralInfo)
 

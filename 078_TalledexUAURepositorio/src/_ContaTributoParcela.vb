@@ -51,7 +51,7 @@ Public MustInherit Class _ContaTributoParcela
 			Get 
 				' The condition is created with Operand.Undefined; the comparison is set by the
 				' caller on the returned object.
-				Dim where As WhereParameter = New WhereParameter(ColumnNames.TipoCt_ctp, Parameters.TipoCt_ctp, WhereParameter.Operand.Undefined)
+				Dim where As WhereParameter = New WhereParameter(ColumnNames.TipoCt_ctp, Parameters.TipoCt_ctp, WhereParameter.Operand.Equal)
 				Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
 				Return where
 			End Get
@@ -59,7 +59,7 @@ Public MustInherit Class _ContaTributoParcela
 
 		Public ReadOnly Property NumCt_ctp() As WhereParameter
 			Get 
-				Dim where As WhereParameter = New WhereParameter(ColumnNames.NumCt_ctp, Parameters.NumCt_ctp, WhereParameter.Operand.Undefined)
+				Dim where As WhereParameter = New WhereParameter(ColumnNames.NumCt_ctp, Parameters.NumCt_ctp, WhereParameter.Operand.Equal)
 				Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
 				Return where
 			End Get
@@ -67,7 +67,7 @@ Public MustInherit Class _ContaTributoParcela
 
 		Public ReadOnly Property AnoExercicio_ctp() As WhereParameter
 			Get 
-				Dim where As WhereParameter = New WhereParameter(ColumnNames.AnoExercicio_ctp, Parameters.AnoExercicio_ctp, WhereParameter.Operand.Undefined)
+				Dim where As WhereParameter = New WhereParameter(ColumnNames.AnoExercicio_ctp, Parameters.AnoExercicio_ctp, WhereParameter.Operand.Equal)
 				Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
 				Return where
 			End Get
@@ -75,7 +75,7 @@ Public MustInherit Class _ContaTributoParcela
 
 		Public ReadOnly Property Parcela_ctp() As WhereParameter
 			Get 
-				Dim where As WhereParameter = New WhereParameter(ColumnNames.Parcela_ctp, Parameters.Parcela_ctp, WhereParameter.Operand.Undefined)
+				Dim where As WhereParameter = New WhereParameter(ColumnNames.Parcela_ctp, Parameters.Parcela_ctp, WhereParameter.Operand.Equal)
 				Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
 				Return where
 			End Get
@@ -83,7 +83,7 @@ Public MustInherit Class _ContaTributoParcela
 
 		Public ReadOnly Property Vencimento_ctp() As WhereParameter
 			Get 
-				Dim where As WhereParameter = New WhereParameter(ColumnNames.Vencimento_ctp, Parameters.Vencimento_ctp, WhereParameter.Operand.Undefined)
+				Dim where As WhereParameter = New WhereParameter(ColumnNames.Vencimento_ctp, Parameters.Vencimento_ctp, WhereParameter.Operand.Equal)
 				Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
 				Return where
 			End Get
@@ -91,7 +91,7 @@ Public MustInherit Class _ContaTributoParcela
 
 		Public ReadOnly Property Valor_ctp() As WhereParameter
 			Get 
-				Dim where As WhereParameter = New WhereParameter(ColumnNames.Valor_ctp, Parameters.Valor_ctp, WhereParameter.Operand.Undefined)
+				Dim where As WhereParameter = New WhereParameter(ColumnNames.Valor_ctp, Parameters.Valor_ctp, WhereParameter.Operand.Equal)
 				Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
 				Return where
 			End Get
@@ -99,7 +99,7 @@ Public MustInherit Class _ContaTributoParcela
 
 		Public ReadOnly Property Situacao_ctp() As WhereParameter
 			Get 
-				Dim where As WhereParameter = New WhereParameter(ColumnNames.Situacao_ctp, Parameters.Situacao_ctp, WhereParameter.Operand.Undefined)
+				Dim where As WhereParameter = New WhereParameter(ColumnNames.Situacao_ctp, Parameters.Situacao_ctp, WhereParameter.Operand.Equal)
 				Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
 				Return where
 			End Get
@@ -107,7 +107,7 @@ Public MustInherit Class _ContaTributoParcela
 
 		Public ReadOnly Property TotalParc_ctp() As WhereParameter
 			Get 
-				Dim where As WhereParameter = New WhereParameter(ColumnNames.TotalParc_ctp, Parameters.TotalParc_ctp, WhereParameter.Operand.Undefined)
+				Dim where As WhereParameter = New WhereParameter(ColumnNames.TotalParc_ctp, Parameters.TotalParc_ctp, WhereParameter.Operand.Equal)
 				Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
 				Return where
 			End Get
@@ -115,7 +115,7 @@ Public MustInherit Class _ContaTributoParcela
 
 		Public ReadOnly Property UsrCad_ctp() As WhereParameter
 			Get 
-				Dim where As WhereParameter = New WhereParameter(ColumnNames.UsrCad_ctp, Parameters.UsrCad_ctp, WhereParameter.Operand.Undefined)
+				Dim where As WhereParameter = New WhereParameter(ColumnNames.UsrCad_ctp, Parameters.UsrCad_ctp, WhereParameter.Operand.Equal)
 				Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
 				Return where
 			End Get
@@ -123,7 +123,7 @@ Public MustInherit Class _ContaTributoParcela
 
 		Public ReadOnly Property DataCad_ctp() As WhereParameter
 			Get 
-				Dim where As WhereParameter = New WhereParameter(ColumnNames.DataCad_ctp, Parameters.DataCad_ctp, WhereParameter.Operand.Undefined)
+				Dim where As WhereParameter = New WhereParameter(ColumnNames.DataCad_ctp, Parameters.DataCad_ctp, WhereParameter.Operand.Equal)
 				Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
 				Return where
 			End Get
@@ -131,7 +131,7 @@ Public MustInherit Class _ContaTributoParcela
 
 		Public ReadOnly Property Responsavel_ctp() As WhereParameter
 			Get 
-				Dim where As WhereParameter = New WhereParameter(ColumnNames.Responsavel_ctp, Parameters.Responsavel_ctp, WhereParameter.Operand.Undefined)
+				Dim where As WhereParameter = New WhereParameter(ColumnNames.Responsavel_ctp, Parameters.Responsavel_ctp, WhereParameter.Operand.Equal)
 				Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
 				Return where
 			End Get
@@ -139,7 +139,7 @@ Public MustInherit Class _ContaTributoParcela
 
 		Public ReadOnly Property GerarProc_ctp() As WhereParameter
 			Get 
-				Dim where As WhereParameter = New WhereParameter(ColumnNames.GerarProc_ctp, Parameters.GerarProc_ctp, WhereParameter.Operand.Undefined)
+				Dim where As WhereParameter = New WhereParameter(ColumnNames.GerarProc_ctp, Parameters.GerarProc_ctp, WhereParameter.Operand.Equal)
 				Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
 				Return where
 			End Get
@@ -147,7 +147,7 @@ Public MustInherit Class _ContaTributoParcela
 
 		Public ReadOnly Property Pagador_ctp() As WhereParameter
 			Get 
-				Dim where As WhereParameter = New WhereParameter(ColumnNames.Pagador_ctp, Parameters.Pagador_ctp, WhereParameter.Operand.Undefined)
+				Dim where As WhereParameter = New WhereParameter(ColumnNames.Pagador_ctp, Parameters.Pagador_ctp, WhereParameter.Operand.Equal)
 				Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
 				Return where
 			End Get
@@ -155,7 +155,7 @@ Public MustInherit Class _ContaTributoParcela
 
 		Public ReadOnly Property EmpresaProc_ctp() As WhereParameter
 			Get 
-				Dim where As WhereParameter = New WhereParameter(ColumnNames.EmpresaProc_ctp, Parameters.EmpresaProc_ctp, WhereParameter.Operand.Undefined)
+				Dim where As WhereParameter = New WhereParameter(ColumnNames.EmpresaProc_ctp, Parameters.EmpresaProc_ctp, WhereParameter.Operand.Equal)
 				Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
 				Return where
 			End Get
@@ -163,7 +163,7 @@ Public MustInherit Class _ContaTributoParcela
 
 		Public ReadOnly Property ObraProc_ctp() As WhereParameter
 			Get 
-				Dim where As WhereParameter = New WhereParameter(ColumnNames.ObraProc_ctp, Parameters.ObraProc_ctp, WhereParameter.Operand.Undefined)
+				Dim where As WhereParameter = New WhereParameter(ColumnNames.ObraProc_ctp, Parameters.ObraProc_ctp, WhereParameter.Operand.Equal)
 				Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
 				Return where
 			End Get
@@ -171,7 +171,7 @@ Public MustInherit Class _ContaTributoParcela
 
 		Public ReadOnly Property NumProc_ctp() As WhereParameter
 			Get 
-				Dim where As WhereParameter = New WhereParameter(ColumnNames.NumProc_ctp, Parameters.NumProc_ctp, WhereParameter.Operand.Undefined)
+				Dim where As WhereParameter = New WhereParameter(ColumnNames.NumProc_ctp, Parameters.NumProc_ctp, WhereParameter.Operand.Equal)
 				Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
 				Return where
 			End Get
@@ -814,7 +814,7 @@ Public MustInherit Class _ContaTributoParcela
 
 				Else
 
-					clause = New JoinCondition(fromColumnName, columnParameter, "", WhereParameter.Operand.Undefined, False, Nothing, Nothing)
+					clause = New JoinCondition(fromColumnName, columnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
 					Me._joinparameter.AddJoinCondition(clause)
 
 				End If
@@ -1039,7 +1039,7 @@ Public MustInherit Class _ContaTributoParcela
 				If Me._clause.JoinConditions.ContainsKey("TipoCt_ctp") Then
 					param = Me._clause.JoinConditions("TipoCt_ctp")
 				Else
-					param = New JoinCondition("TipoCt_ctp", Parameters.TipoCt_ctp, "", WhereParameter.Operand.Undefined, False, Nothing, "ContaTributoParcela")
+					param = New JoinCondition("TipoCt_ctp", Parameters.TipoCt_ctp, "", WhereParameter.Operand.Equal, False, Nothing, "ContaTributoParcela")
 					Me._clause.AddJoinCondition(param)
 				End If
 				Return param
@@ -1052,7 +1052,7 @@ Public MustInherit Class _ContaTributoParcela
 				If Me._clause.JoinConditions.ContainsKey("NumCt_ctp") Then
 					param = Me._clause.JoinConditions("NumCt_ctp")
 				Else
-					param = New JoinCondition("NumCt_ctp", Parameters.NumCt_ctp, "", WhereParameter.Operand.Undefined, False, Nothing, "ContaTributoParcela")
+					param = New JoinCondition("NumCt_ctp", Parameters.NumCt_ctp, "", WhereParameter.Operand.Equal, False, Nothing, "ContaTributoParcela")
 					Me._clause.AddJoinCondition(param)
 				End If
 				Return param
@@ -1065,7 +1065,7 @@ Public MustInherit Class _ContaTributoParcela
 				If Me._clause.JoinConditions.ContainsKey("AnoExercicio_ctp") Then
 					param = Me._clause.JoinConditions("AnoExercicio_ctp")
 				Else
-					param = New JoinCondition("AnoExercicio_ctp", Parameters.AnoExercicio_ctp, "", WhereParameter.Operand.Undefined, False, Nothing, "ContaTributoParcela")
+					param = New JoinCondition("AnoExercicio_ctp", Parameters.AnoExercicio_ctp, "", WhereParameter.Operand.Equal, False, Nothing, "ContaTributoParcela")
 					Me._clause.AddJoinCondition(param)
 				End If
 				Return param
@@ -1078,7 +1078,7 @@ Public MustInherit Class _ContaTributoParcela
 				If Me._clause.JoinConditions.ContainsKey("Parcela_ctp") Then
 					param = Me._clause.JoinConditions("Parcela_ctp")
 				Else
-					param = New JoinCondition("Parcela_ctp", Parameters.Parcela_ctp, "", WhereParameter.Operand.Undefined, False, Nothing, "ContaTributoParcela")
+					param = New JoinCondition("Parcela_ctp", Parameters.Parcela_ctp, "", WhereParameter.Operand.Equal, False, Nothing, "ContaTributoParcela")
 					Me._clause.AddJoinCondition(param)
 				End If
 				Return param
@@ -1091,7 +1091,7 @@ Public MustInherit Class _ContaTributoParcela
 				If Me._clause.JoinConditions.ContainsKey("Vencimento_ctp") Then
 					param = Me._clause.JoinConditions("Vencimento_ctp")
 				Else
-					param = New JoinCondition("Vencimento_ctp", Parameters.Vencimento_ctp, "", WhereParameter.Operand.Undefined, False, Nothing, "ContaTributoParcela")
+					param = New JoinCondition("Vencimento_ctp", Parameters.Vencimento_ctp, "", WhereParameter.Operand.Equal, False, Nothing, "ContaTributoParcela")
 					Me._clause.AddJoinCondition(param)
 				End If
 				Return param
@@ -1104,7 +1104,7 @@ Public MustInherit Class _ContaTributoParcela
 				If Me._clause.JoinConditions.ContainsKey("Valor_ctp") Then
 					param = Me._clause.JoinConditions("Valor_ctp")
 				Else
-					param = New JoinCondition("Valor_ctp", Parameters.Valor_ctp, "", WhereParameter.Operand.Undefined, False, Nothing, "ContaTributoParcela")
+					param = New JoinCondition("Valor_ctp", Parameters.Valor_ctp, "", WhereParameter.Operand.Equal, False, Nothing, "ContaTributoParcela")
 					Me._clause.AddJoinCondition(param)
 				End If
 				Return param
@@ -1117,7 +1117,7 @@ Public MustInherit Class _ContaTributoParcela
 				If Me._clause.JoinConditions.ContainsKey("Situacao_ctp") Then
 					param = Me._clause.JoinConditions("Situacao_ctp")
 				Else
-					param = New JoinCondition("Situacao_ctp", Parameters.Situacao_ctp, "", WhereParameter.Operand.Undefined, False, Nothing, "ContaTributoParcela")
+					param = New JoinCondition("Situacao_ctp", Parameters.Situacao_ctp, "", WhereParameter.Operand.Equal, False, Nothing, "ContaTributoParcela")
 					Me._clause.AddJoinCondition(param)
 				End If
 				Return param
@@ -1130,7 +1130,7 @@ Public MustInherit Class _ContaTributoParcela
 				If Me._clause.JoinConditions.ContainsKey("TotalParc_ctp") Then
 					param = Me._clause.JoinConditions("TotalParc_ctp")
 				Else
-					param = New JoinCondition("TotalParc_ctp", Parameters.TotalParc_ctp, "", WhereParameter.Operand.Undefined, False, Nothing, "ContaTributoParcela")
+					param = New JoinCondition("TotalParc_ctp", Parameters.TotalParc_ctp, "", WhereParameter.Operand.Equal, False, Nothing, "ContaTributoParcela")
 					Me._clause.AddJoinCondition(param)
 				End If
 				Return param
@@ -1143,7 +1143,7 @@ Public MustInherit Class _ContaTributoParcela
 				If Me._clause.JoinConditions.ContainsKey("UsrCad_ctp") Then
 					param = Me._clause.JoinConditions("UsrCad_ctp")
 				Else
-					param = New JoinCondition("UsrCad_ctp", Parameters.UsrCad_ctp, "", WhereParameter.Operand.Undefined, False, Nothing, "ContaTributoParcela")
+					param = New JoinCondition("UsrCad_ctp", Parameters.UsrCad_ctp, "", WhereParameter.Operand.Equal, False, Nothing, "ContaTributoParcela")
 					Me._clause.AddJoinCondition(param)
 				End If
 				Return param
@@ -1156,7 +1156,7 @@ Public MustInherit Class _ContaTributoParcela
 				If Me._clause.JoinConditions.ContainsKey("DataCad_ctp") Then
 					param = Me._clause.JoinConditions("DataCad_ctp")
 				Else
-					param = New JoinCondition("DataCad_ctp", Parameters.DataCad_ctp, "", WhereParameter.Operand.Undefined, False, Nothing, "ContaTributoParcela")
+					param = New JoinCondition("DataCad_ctp", Parameters.DataCad_ctp, "", WhereParameter.Operand.Equal, False, Nothing, "ContaTributoParcela")
 					Me._clause.AddJoinCondition(param)
 				End If
 				Return param
@@ -1169,7 +1169,7 @@ Public MustInherit Class _ContaTributoParcela
 				If Me._clause.JoinConditions.ContainsKey("Responsavel_ctp") Then
 					param = Me._clause.JoinConditions("Responsavel_ctp")
 				Else
-					param = New JoinCondition("Responsavel_ctp", Parameters.Responsavel_ctp, "", WhereParameter.Operand.Undefined, False, Nothing, "ContaTributoParcela")
+					param = New JoinCondition("Responsavel_ctp", Parameters.Responsavel_ctp, "", WhereParameter.Operand.Equal, False, Nothing, "ContaTributoParcela")
 					Me._clause.AddJoinCondition(param)
 				End If
 				Return param
@@ -1182,7 +1182,7 @@ Public MustInherit Class _ContaTributoParcela
 				If Me._clause.JoinConditions.ContainsKey("GerarProc_ctp") Then
 					param = Me._clause.JoinConditions("GerarProc_ctp")
 				Else
-					param = New JoinCondition("GerarProc_ctp", Parameters.GerarProc_ctp, "", WhereParameter.Operand.Undefined, False, Nothing, "ContaTributoParcela")
+					param = New JoinCondition("GerarProc_ctp", Parameters.GerarProc_ctp, "", WhereParameter.Operand.Equal, False, Nothing, "ContaTributoParcela")
 					Me._clause.AddJoinCondition(param)
 				End If
 				Return param
@@ -1195,7 +1195,7 @@ Public MustInherit Class _ContaTributoParcela
 				If Me._clause.JoinConditions.ContainsKey("Pagador_ctp") Then
 					param = Me._clause.JoinConditions("Pagador_ctp")
 				Else
-					param = New JoinCondition("Pagador_ctp", Parameters.Pagador_ctp, "", WhereParameter.Operand.Undefined, False, Nothing, "ContaTributoParcela")
+					param = New JoinCondition("Pagador_ctp", Parameters.Pagador_ctp, "", WhereParameter.Operand.Equal, False, Nothing, "ContaTributoParcela")
 					Me._clause.AddJoinCondition(param)
 				End If
 				Return param
@@ -1208,7 +1208,7 @@ Public MustInherit Class _ContaTributoParcela
 				If Me._clause.JoinConditions.ContainsKey("EmpresaProc_ctp") Then
 					param = Me._clause.JoinConditions("EmpresaProc_ctp")
 				Else
-					param = New JoinCondition("EmpresaProc_ctp", Parameters.EmpresaProc_ctp, "", WhereParameter.Operand.Undefined, False, Nothing, "ContaTributoParcela")
+					param = New JoinCondition("EmpresaProc_ctp", Parameters.EmpresaProc_ctp, "", WhereParameter.Operand.Equal, False, Nothing, "ContaTributoParcela")
 					Me._clause.AddJoinCondition(param)
 				End If
 				Return param
@@ -1221,7 +1221,7 @@ Public MustInherit Class _ContaTributoParcela
 				If Me._clause.JoinConditions.ContainsKey("ObraProc_ctp") Then
 					param = Me._clause.JoinConditions("ObraProc_ctp")
 				Else
-					param = New JoinCondition("ObraProc_ctp", Parameters.ObraProc_ctp, "", WhereParameter.Operand.Undefined, False, Nothing, "ContaTributoParcela")
+					param = New JoinCondition("ObraProc_ctp", Parameters.ObraProc_ctp, "", WhereParameter.Operand.Equal, False, Nothing, "ContaTributoParcela")
 					Me._clause.AddJoinCondition(param)
 				End If
 				Return param
@@ -1234,7 +1234,7 @@ Public MustInherit Class _ContaTributoParcela
 				If Me._clause.JoinConditions.ContainsKey("NumProc_ctp") Then
 					param = Me._clause.JoinConditions("NumProc_ctp")
 				Else
-					param = New JoinCondition("NumProc_ctp", Parameters.NumProc_ctp, "", WhereParameter.Operand.Undefined, False, Nothing, "ContaTributoParcela")
+					param = New JoinCondition("NumProc_ctp", Parameters.NumProc_ctp, "", WhereParameter.Operand.Equal, False, Nothing, "ContaTributoParcela")
 					Me._clause.AddJoinCondition(param)
 				End If
 				Return param

@@ -1694,7 +1694,7 @@ Inherits SqlClientEntity
     ''' same primary key, that row is overwritten in place. Otherwise a new row is added. Id_cv is
     ''' never copied, because the key comes from the database.
     ''' </summary>
-    Public Sub AddNew(ByVal objContaVinculoInfo As ContaVinculoInfo)
+    Public Overloads Sub AddNew(ByVal objContaVinculoInfo As ContaVinculoInfo)
 
         Try
 

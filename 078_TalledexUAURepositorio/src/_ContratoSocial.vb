@@ -1345,7 +1345,7 @@ Public MustInherit Class _ContratoSocial
 	''' <summary>
 	''' Copies an info object into the loaded rows.
 	''' </summary>
-	Public Sub AddNew(ByVal objContratoSocialInfo As ContratoSocialInfo)
+	Public Overloads Sub AddNew(ByVal objContratoSocialInfo As ContratoSocialInfo)
 		Try
             ValidaDados(objContratoSocialInfo)
 

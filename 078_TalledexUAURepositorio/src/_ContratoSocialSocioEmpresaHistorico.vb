@@ -2949,7 +2949,7 @@ Public MustInherit Class _ContratoSocialSocioEmpresaHistorico
     ''' The Info object is validated before any row is touched. A validation failure leaves the
     ''' cursor and the loaded rows unchanged.
     ''' </summary>
-    Public Sub AddNew(ByVal objContratoSocialSocioEmpresaHistoricoInfo As ContratoSocialSocioEmpresaHistoricoInfo)
+    Public Overloads Sub AddNew(ByVal objContratoSocialSocioEmpresaHistoricoInfo As ContratoSocialSocioEmpresaHistoricoInfo)
         Try
             ValidaDados(objContratoSocialSocioEmpresaHistoricoInfo)
             ' This works as an upsert on the loaded rows. When rows are loaded,

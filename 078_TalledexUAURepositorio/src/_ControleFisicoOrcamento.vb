@@ -803,7 +803,7 @@ Protected Overrides Function GetInsertCommand() As Command
 #End Region
 
 #Region "CRUD"
-		Public Sub AddNew(objControleFisicoOrcamentoInfo As ControleFisicoOrcamentoInfo)
+		Public Overloads Sub AddNew(objControleFisicoOrcamentoInfo As ControleFisicoOrcamentoInfo)
 
 			Try
 

@@ -724,7 +724,7 @@ Public MustInherit Class _ControleSPCSerasa
     ''' nothing is loaded. Id_cspc is never copied from the info object, because it is the
     ''' identity column.
     ''' </summary>
-    Public Sub AddNew(ByVal objControleSPCSerasaInfo As ControleSPCSerasaInfo)
+    Public Overloads Sub AddNew(ByVal objControleSPCSerasaInfo As ControleSPCSerasaInfo)
         Try
 
             ' Validation runs before any row is added or found, so a failed check leaves the

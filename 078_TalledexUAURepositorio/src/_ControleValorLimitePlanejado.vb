@@ -503,7 +503,7 @@ Public MustInherit Class _ControleValorLimitePlanejado
     ''' the lookup leaves DefaultView at EOF. Otherwise the assignments below overwrite the row
     ''' the lookup positioned on, so the same key is never added twice to the loaded set.
     ''' </summary>
-    Public Sub AddNew(ByVal objControleValorLimitePlanejadoInfo As ControleValorLimitePlanejadoInfo)
+    Public Overloads Sub AddNew(ByVal objControleValorLimitePlanejadoInfo As ControleValorLimitePlanejadoInfo)
         Try
             ' Validation runs before any row is added or positioned, so rejected input leaves
             ' the recordset unchanged.

@@ -938,7 +938,7 @@ Public MustInherit Class _ConversaoUnid
         End Try
     End Sub
 
-    Public Sub AddNew(ByVal objConversaoUnidInfo As ConversaoUnidInfo)
+    Public Overloads Sub AddNew(ByVal objConversaoUnidInfo As ConversaoUnidInfo)
         Try
             ValidaDados(objConversaoUnidInfo)
 

@@ -1896,7 +1896,7 @@ Public MustInherit Class _CotaNet
 
 #Region "CRUD"
 
-    Public Sub AddNew(ByVal objCotaNetInfo As CotaNetInfo)
+    Public Overloads Sub AddNew(ByVal objCotaNetInfo As CotaNetInfo)
         Try
 
             ValidaDados(objCotaNetInfo)

@@ -1965,7 +1965,7 @@ Public MustInherit Class _Cotacao
     ''' found, the fields below overwrite that row instead of adding a second row with the same
     ''' key. A new row is added only when the key is not found or nothing is loaded.
     ''' </summary>
-    Public Sub AddNew(ByVal objCotacaoInfo As CotacaoInfo)
+    Public Overloads Sub AddNew(ByVal objCotacaoInfo As CotacaoInfo)
         Try
             Me.ValidaDados(objCotacaoInfo)
             ' FindByPrimaryKey runs only when there are loaded rows. An empty set always gets

@@ -733,7 +733,7 @@ Public MustInherit Class _CtrMnu
         End Try
 	End Sub
 
-	Public Sub AddNew( objCtrMnuInfo AS CtrMnuInfo )	
+	Public Overloads Sub AddNew( objCtrMnuInfo AS CtrMnuInfo )	
 		Try
 			ValidaDados(objCtrMnuInfo)																							
 

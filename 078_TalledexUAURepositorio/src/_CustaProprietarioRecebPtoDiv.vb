@@ -743,7 +743,7 @@ Private Sub ValidaDadosNotNull(objCustaProprietarioRecebPtoDivInfo as CustaPropr
 End Sub
 #End Region
 
-Public Sub AddNew (objCustaProprietarioRecebPtoDivInfo As CustaProprietarioRecebPtoDivInfo )
+Public Overloads Sub AddNew (objCustaProprietarioRecebPtoDivInfo As CustaProprietarioRecebPtoDivInfo )
 
 	Try
 

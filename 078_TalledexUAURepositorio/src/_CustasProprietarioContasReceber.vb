@@ -1490,7 +1490,7 @@ Public MustInherit Class _CustasProprietarioContasReceber
 	''' Writes into the loaded set, not the database. If rows are loaded and one matches the key,
 	''' that row is overwritten. Otherwise a new row is appended.
 	''' </summary>
-	Public Sub AddNew(objCustasProprietarioContasReceberInfo As CustasProprietarioContasReceberInfo)
+	Public Overloads Sub AddNew(objCustasProprietarioContasReceberInfo As CustasProprietarioContasReceberInfo)
 		Try
 			Me.ValidaDados(objCustasProprietarioContasReceberInfo)
 

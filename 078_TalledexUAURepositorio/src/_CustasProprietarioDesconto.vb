@@ -1602,7 +1602,7 @@ Public MustInherit Class _CustasProprietarioDesconto
 				Private _clause As JoinParameter
 			End Class
 		
-			Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal_) As JoinCondition
+			Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition
 			
 				Dim where As JoinCondition
 				Dim FromTableColumnName As String
@@ -1892,7 +1892,7 @@ Public MustInherit Class _CustasProprietarioDesconto
         ''' Validates the info object, moves to the matching loaded row or adds a new one, and then
         ''' copies all twelve columns into that row.
         ''' </summary>
-        Public Sub AddNew(ByVal objCustasProprietarioDescontoInfo As CustasProprietarioDescontoInfo)
+        Public Overloads Sub AddNew(ByVal objCustasProprietarioDescontoInfo As CustasProprietarioDescontoInfo)
             Try
                 ' Validation runs before any row is added or moved to, so invalid data leaves the
                 ' loaded rows unchanged.

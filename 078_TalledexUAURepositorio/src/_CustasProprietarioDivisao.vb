@@ -3064,7 +3064,7 @@ Public MustInherit Class _CustasProprietarioDivisao
     ''' row is added. Validation runs first, so an Info missing a required value changes
     ''' nothing.
     ''' </summary>
-    Public Sub AddNew(ByVal objCustasProprietarioDivisaoInfo As CustasProprietarioDivisaoInfo)
+    Public Overloads Sub AddNew(ByVal objCustasProprietarioDivisaoInfo As CustasProprietarioDivisaoInfo)
         Try
 
             ValidaDados(objCustasProprietarioDivisaoInfo)

@@ -1444,7 +1444,7 @@ End Class
     ''' being added again. Otherwise a new row is appended. With nothing loaded the search is
     ''' skipped.
     ''' </summary>
-    Public Sub AddNew(ByVal objDadosBancarioParcProcInfo As DadosBancarioParcProcInfo)
+    Public Overloads Sub AddNew(ByVal objDadosBancarioParcProcInfo As DadosBancarioParcProcInfo)
 
         Try
             ValidaDados(objDadosBancarioParcProcInfo)

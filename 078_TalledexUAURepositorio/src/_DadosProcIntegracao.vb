@@ -2027,7 +2027,7 @@ Public MustInherit Class _DadosProcIntegracao
     ''' appended. Validation runs first, so an Info with Obra_Proc set to Nothing never reaches
     ''' the recordset.
     ''' </summary>
-    Public Sub AddNew(ByVal objDadosProcIntegracaoInfo As DadosProcIntegracaoInfo)
+    Public Overloads Sub AddNew(ByVal objDadosProcIntegracaoInfo As DadosProcIntegracaoInfo)
 
         Try
 

@@ -530,7 +530,7 @@ Public MustInherit Class _Dashboard
     ''' produce a second buffered row. A new row is added only when the key is missing or nothing is
     ''' loaded.
     ''' </summary>
-    Public Sub AddNew(objDashboardInfo As DashboardInfo)
+    Public Overloads Sub AddNew(objDashboardInfo As DashboardInfo)
         Try
             ValidaDados(objDashboardInfo)
             If Me.RowCount <> 0 Then

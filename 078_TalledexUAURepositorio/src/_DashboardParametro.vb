@@ -404,7 +404,7 @@ Public MustInherit Class _DashboardParametro
 	''' loaded, its fields are overwritten in place. Otherwise a new row is added. An empty
 	''' recordset always gets a new row without a search.
 	''' </summary>
-	Public Sub AddNew(objDashboardParametroInfo As DashboardParametroInfo)
+	Public Overloads Sub AddNew(objDashboardParametroInfo As DashboardParametroInfo)
 		Try
 			Me.ValidaDados(objDashboardParametroInfo)
 			If Me.RowCount <> 0 Then

@@ -1137,7 +1137,7 @@ End Sub
 	End Try
 End Sub
 
-Public Sub AddNew(ByVal objDeParaESocialInfo As DeParaESocialInfo)
+Public Overloads Sub AddNew(ByVal objDeParaESocialInfo As DeParaESocialInfo)
 	Try
 		ValidaDados(objDeParaESocialInfo)
     		

@@ -363,7 +363,7 @@ Inherits SqlClientEntity
     ''' overwritten instead of a second row with a duplicate key being added. The search covers
     ''' only loaded rows, not the table. With nothing loaded, a new row is always added.
     ''' </summary>
-    Public Sub AddNew(ByVal objDeParaimportaFolhaInfo As DeParaimportaFolhaInfo)
+    Public Overloads Sub AddNew(ByVal objDeParaimportaFolhaInfo As DeParaimportaFolhaInfo)
         'Adicionado Try Catch para que seja capturada a excessao na camada de Controller
         Try
             ValidaDados(objDeParaimportaFolhaInfo)

@@ -600,7 +600,7 @@ Public MustInherit Class _DeclaracoesMunicipais
 #End Region
 
 #Region "ADD NEW LINE - INFO"
-	Public Sub AddNew(ByVal objDeclaracoesMunicipaisInfo As DeclaracoesMunicipaisInfo)
+	Public Overloads Sub AddNew(ByVal objDeclaracoesMunicipaisInfo As DeclaracoesMunicipaisInfo)
 		Try
 			ValidaDados(objDeclaracoesMunicipaisInfo)
 			If Me.RowCount <> 0 Then

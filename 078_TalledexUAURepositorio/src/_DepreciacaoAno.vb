@@ -1046,7 +1046,7 @@ Public MustInherit Class _DepreciacaoAno
 	''' matching row is overwritten in place. Validation runs first, so a rejected info leaves the
 	''' recordset's rows and position untouched.
 	''' </summary>
-	Public Sub AddNew(objDepreciacaoAnoInfo As DepreciacaoAnoInfo)
+	Public Overloads Sub AddNew(objDepreciacaoAnoInfo As DepreciacaoAnoInfo)
 
 		Dim intRowCount As Int32
 

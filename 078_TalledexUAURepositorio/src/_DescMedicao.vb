@@ -1095,7 +1095,7 @@ End Sub
 ''' instead of a second row being added. Otherwise a new row is appended. Either way, the
 ''' four key columns are then always assigned.
 ''' </summary>
-Public Sub AddNew( ByVal objDescMedicaoInfo as DescMedicaoInfo )
+Public Overloads Sub AddNew( ByVal objDescMedicaoInfo as DescMedicaoInfo )
 
 Try
 'Valida Dados

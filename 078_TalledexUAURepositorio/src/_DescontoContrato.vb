@@ -2499,7 +2499,7 @@ Public MustInherit Class _DescontoContrato
 
         End Sub
 
-        Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Eq) As JoinCondition
+        Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition
             Dim LeftColumn As String
             Dim jcondition As JoinCondition
             If FromJoinClause Is Nothing Then

@@ -1916,7 +1916,7 @@ Public Class JoinClause
 			_joinparameter.JoinConditions.Clear()
 		End Sub
 		
-		Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal_) As JoinCondition
+		Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition
 			Dim stJoinCondition As String
 			Dim joinCondition As JoinCondition
 			

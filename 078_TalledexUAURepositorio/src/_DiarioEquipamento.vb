@@ -1887,7 +1887,7 @@ Public MustInherit Class _DiarioEquipamento
 			Me._joinparameter.JoinConditions.Clear()
 		End Sub
 
-		Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.EqualTo) As JoinCondition
+		Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition
 
 			Dim localcondition As JoinCondition
 			' The key joins the other clause's alias with the parameter name minus "@". Alias "E"

@@ -1232,7 +1232,7 @@ Public MustInherit Class _DiarioObra
 	''' in place instead of a new one being added. With no rows loaded, a new row is always
 	''' added. Num_dob is not copied because the database assigns it.
 	''' </summary>
-	Public Sub AddNew(ByVal objDiarioObraInfo As DiarioObraInfo)
+	Public Overloads Sub AddNew(ByVal objDiarioObraInfo As DiarioObraInfo)
 		
 		Try
 			ValidaDados(objDiarioObraInfo)

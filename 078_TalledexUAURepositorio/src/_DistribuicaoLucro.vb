@@ -695,7 +695,7 @@ Public MustInherit Class _DistribuicaoLucro
         End Try
     End Sub
 
-    Public Sub AddNew(ByVal objDistribuicaoLucroInfo As DistribuicaoLucroInfo)
+    Public Overloads Sub AddNew(ByVal objDistribuicaoLucroInfo As DistribuicaoLucroInfo)
         Try
             ValidaDados(objDistribuicaoLucroInfo)
 			

@@ -696,7 +696,7 @@ Public MustInherit Class _DistribuicaoLucroComposicaoSocio : Inherits SqlClientE
     ''' the same key, that row is overwritten in place. Otherwise, and always when nothing is
     ''' loaded, a new row is added.
     ''' </summary>
-    Public Sub AddNew(objDistribuicaoLucroComposicaoSocioInfo As DistribuicaoLucroComposicaoSocioInfo)
+    Public Overloads Sub AddNew(objDistribuicaoLucroComposicaoSocioInfo As DistribuicaoLucroComposicaoSocioInfo)
         Try
             ValidaDados(objDistribuicaoLucroComposicaoSocioInfo)
 

@@ -1231,7 +1231,7 @@ Public MustInherit Class _DistribuicaoLucroGeradaValorDespSocio
 
 #Region "Metodos Personalizados"
 
-    Public Sub AddNew( _
+    Public Overloads Sub AddNew( _
         ByVal objDistribuicaoLucroGeradaValorDespSocioInfo As DistribuicaoLucroGeradaValorDespSocioInfo)
 
         Try

@@ -1548,7 +1548,7 @@ End Property
 
 #Region "CRUD"
 
-   Public Sub AddNew(objDistribuicaoLucroGeradaValorProcessoInfo As DistribuicaoLucroGeradaValorProcessoInfo)
+   Public Overloads Sub AddNew(objDistribuicaoLucroGeradaValorProcessoInfo As DistribuicaoLucroGeradaValorProcessoInfo)
        Try
            ValidaDados(objDistribuicaoLucroGeradaValorProcessoInfo)
            ' When rows are loaded, FindByPrimaryKey positions the view. A new row is added only

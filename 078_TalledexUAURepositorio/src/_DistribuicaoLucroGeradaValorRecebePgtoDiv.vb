@@ -1449,7 +1449,7 @@ Public MustInherit Class _DistribuicaoLucroGeradaValorRecebePgtoDiv
 	'''	<para>Método AddNew customizado.</para>
 	''' </summary>
 	''' 
-	Public Sub AddNew(ByVal objDistribuicaoLucroGeradaValorRecebePgtoDivInfo As DistribuicaoLucroGeradaValorRecebePgtoDivInfo)
+	Public Overloads Sub AddNew(ByVal objDistribuicaoLucroGeradaValorRecebePgtoDivInfo As DistribuicaoLucroGeradaValorRecebePgtoDivInfo)
 
 		Try
 			Me.ValidaDados(objDistribuicaoLucroGeradaValorRecebePgtoDivInfo)

@@ -1102,7 +1102,7 @@ Public MustInherit Class _Divulgacao
             Throw 
         End Try
     End Sub
-    Public Sub AddNew(ByVal objDivulgacaoInfo as DivulgacaoInfo )
+    Public Overloads Sub AddNew(ByVal objDivulgacaoInfo as DivulgacaoInfo )
         Try
             ' Validation runs before any row is added or the cursor is moved, so invalid input
             ' throws and leaves the loaded set unchanged.

@@ -1453,7 +1453,7 @@ Public MustInherit Class _EPIAmbTrabalho
 	''' Works on the rows already loaded. When a loaded row has the same key, that row is
 	''' overwritten; otherwise a new row is added and filled.
 	''' </summary>
-	Public Sub AddNew(objEPIAmbTrabalhoInfo As EPIAmbTrabalhoInfo)
+	Public Overloads Sub AddNew(objEPIAmbTrabalhoInfo As EPIAmbTrabalhoInfo)
 		Try
 			ValidaDados(objEPIAmbTrabalhoInfo)
 

@@ -1008,7 +1008,7 @@ Public MustInherit Class _EmailCorporativo
 	''' Upsert into the loaded row set. An existing row with the same key is overwritten in place.
 	''' Otherwise a new row is appended. Nothing is written to the database here.
 	''' </summary>
-	Public Sub AddNew(ByVal objEmailCorporativoInfo As EmailCorporativoInfo)
+	Public Overloads Sub AddNew(ByVal objEmailCorporativoInfo As EmailCorporativoInfo)
 		Try
 			ValidaDados(objEmailCorporativoInfo)
     		

@@ -434,7 +434,7 @@ ByVal Empresa_EncTri As Int16, ByVal NumEnc_EncTri As Int32, ByVal NumTri_EncTri
     ''' Adds a row, or reuses one already loaded with the same four-part key, then copies the
     ''' key values into the current row.
     ''' </summary>
-    Public Sub AddNew(ByVal objEmpEncTributoInfo As EmpEncTributoInfo)
+    Public Overloads Sub AddNew(ByVal objEmpEncTributoInfo As EmpEncTributoInfo)
 
         Try
 

@@ -883,7 +883,7 @@ Public MustInherit Class _EmpFiscalCTe
         End Try
     End Sub
     
-    Public Sub AddNew(objEmpFiscalCTeInfo as EmpFiscalCTeInfo)
+    Public Overloads Sub AddNew(objEmpFiscalCTeInfo as EmpFiscalCTeInfo)
         Try
             ValidaDados(objEmpFiscalCTeInfo)
             

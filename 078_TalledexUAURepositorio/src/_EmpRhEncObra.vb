@@ -2793,7 +2793,7 @@ Public MustInherit Class _EmpRhEncObra
 	''' the same Num_Enc, that row is overwritten in place. Otherwise a new row is added. Validation
 	''' failure throws before any row is added or changed.
 	''' </summary>
-	Public Sub AddNew(ByVal objEmpRhEncObraInfo As EmpRhEncObraInfo)
+	Public Overloads Sub AddNew(ByVal objEmpRhEncObraInfo As EmpRhEncObraInfo)
 		Try
 			ValidaDados(objEmpRhEncObraInfo)
 			If Me.RowCount <> 0 Then

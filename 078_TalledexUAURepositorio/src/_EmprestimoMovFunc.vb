@@ -769,7 +769,7 @@ Public MustInherit Class _EmprestimoMovFunc
             Me._joinparameter.JoinConditions.Clear()
         End Sub
         Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As  UAUADODB.Parameter, _
-                        Optional ByVal Operand As Talledex.UAU.DAL.WhereParameter.Operand = Talledex.UAU.DAL.WhereParameter.Operand.ExternalRef) As Talledex.UAU.DAL.JoinCondition
+                        Optional ByVal Operand As Talledex.UAU.DAL.WhereParameter.Operand = Talledex.UAU.DAL.WhereParameter.Operand.Equal) As Talledex.UAU.DAL.JoinCondition
             Dim fromdatabase as String
             If FromJoinClause is Nothing Then
                 fromdatabase = ColumnParameter.Name.Replace("@","")

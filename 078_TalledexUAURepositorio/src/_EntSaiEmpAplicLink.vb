@@ -576,7 +576,7 @@ Public MustInherit Class _EntSaiEmpAplicLink
         ''' already loaded, that row is reused instead of adding a duplicate. Validation runs first,
         ''' so an Info object that fails leaves the loaded rows untouched.
         ''' </summary>
-        Public Sub AddNew(ByVal objEntSaiEmpAplicLinkInfo As EntSaiEmpAplicLinkInfo)
+        Public Overloads Sub AddNew(ByVal objEntSaiEmpAplicLinkInfo As EntSaiEmpAplicLinkInfo)
             Try
 
                 ValidaDados(objEntSaiEmpAplicLinkInfo)

@@ -1407,7 +1407,7 @@ Public MustInherit Class _Envelopes
            _joinparameter.JoinConditions.Clear         
         End Sub
 
-        Public Function AddJoinCondition (ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.None) As JoinCondition
+        Public Function AddJoinCondition (ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition
 
           Dim ParameterName as String = Nothing
 
@@ -1702,7 +1702,7 @@ Public MustInherit Class _Envelopes
     ''' loaded and one has the same key, that row is overwritten in place; otherwise a new row is
     ''' added. Num_env is never copied, because it is the identity.
     ''' </summary>
-    Public Sub AddNew(ByVal objEnvelopesInfo As EnvelopesInfo)
+    Public Overloads Sub AddNew(ByVal objEnvelopesInfo As EnvelopesInfo)
 		
         Try 
 

@@ -1182,7 +1182,7 @@ Public MustInherit Class _EnvelopesDocs
 
     End Sub
 
-    Public Sub AddNew(ByVal objEnvelopesDocsInfo As EnvelopesDocsInfo)
+    Public Overloads Sub AddNew(ByVal objEnvelopesDocsInfo As EnvelopesDocsInfo)
 
         Try
             ' Validation runs before any row is touched, so a rejected info object leaves the

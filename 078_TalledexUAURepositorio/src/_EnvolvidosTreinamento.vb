@@ -1077,7 +1077,7 @@ End Class
 	''' With rows already loaded, an existing row matching the key is overwritten, and a new row is
 	''' added only when the search ends at EOF. With no rows loaded, a new row is always added.
 	''' </summary>
-	Public Sub AddNew(ByVal objEnvolvidosTreinamentoInfo As EnvolvidosTreinamentoInfo)
+	Public Overloads Sub AddNew(ByVal objEnvolvidosTreinamentoInfo As EnvolvidosTreinamentoInfo)
 		Try
 
 			ValidaDados(objEnvolvidosTreinamentoInfo)

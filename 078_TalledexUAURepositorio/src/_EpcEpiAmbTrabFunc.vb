@@ -2414,7 +2414,7 @@ Public MustInherit Class _EpcEpiAmbTrabFunc
     ''' acts as an in-memory upsert: a second call with the same key overwrites the existing row
     ''' rather than adding a duplicate. When nothing is loaded it always appends.
     ''' </summary>
-    Public Sub AddNew(objEpcEpiAmbTrabFuncInfo As EpcEpiAmbTrabFuncInfo)
+    Public Overloads Sub AddNew(objEpcEpiAmbTrabFuncInfo As EpcEpiAmbTrabFuncInfo)
 
         Try
             ' Validation runs before any row is touched, so a rejected info object leaves the row

@@ -1625,7 +1625,7 @@ Public MustInherit Class _EquipProtecaoAmbTrab
 	''' Validates first so a row is never added for incomplete data. If loaded rows already hold
 	''' the same key, that row is overwritten in place instead of a second one being added.
 	''' </summary>
-	Public Sub AddNew( objEquipProtecaoAmbTrabInfo As EquipProtecaoAmbTrabInfo)
+	Public Overloads Sub AddNew( objEquipProtecaoAmbTrabInfo As EquipProtecaoAmbTrabInfo)
 		Try
 		 
 			ValidaDados(objEquipProtecaoAmbTrabInfo)

@@ -621,7 +621,7 @@ Public MustInherit Class _Equipamento
     ''' first: a match is overwritten in place, and no match adds a new row. With an empty set a
     ''' new row is always added.
     ''' </summary>
-    Public Sub AddNew(ByVal objEquipamentoInfo As EquipamentoInfo)
+    Public Overloads Sub AddNew(ByVal objEquipamentoInfo As EquipamentoInfo)
         Try
             ValidaDados(objEquipamentoInfo)
 

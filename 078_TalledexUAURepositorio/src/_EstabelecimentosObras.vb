@@ -682,7 +682,7 @@ Public MustInherit Class _EstabelecimentosObras
             Me._joinparameter.JoinConditions.Clear()
         End Sub
 
-        Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.EqualsToEqual) As JoinCondition
+        Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition
 
             Dim FieldName As String
             If (FromJoinClause Is Nothing) Then

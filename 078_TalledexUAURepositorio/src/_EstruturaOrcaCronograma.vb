@@ -1374,7 +1374,7 @@ End Sub
     ''' Metodo para adicionar linha na tabela
 	''' <c>EstruturaOrcaCronogramaInfo</c>
     ''' </summary>
-    Public Sub AddNew (objEstruturaOrcaCronogramaInfo As EstruturaOrcaCronogramaInfo)
+    Public Overloads Sub AddNew (objEstruturaOrcaCronogramaInfo As EstruturaOrcaCronogramaInfo)
      Try
      
             ' Validation runs before any row is added or moved to, so invalid input leaves the

@@ -750,7 +750,7 @@ Public MustInherit Class _EstruturaOrcaGe
     ''' adds a new one. Validation runs first, so a missing key string leaves the rows
     ''' unchanged.
     ''' </summary>
-    Public Sub AddNew(ByVal objEstruturaOrcaGeInfo As EstruturaOrcaGeInfo)
+    Public Overloads Sub AddNew(ByVal objEstruturaOrcaGeInfo As EstruturaOrcaGeInfo)
         Try
             'Valida se todos os campos significativos estão sendo enviados
             ValidaDados(objEstruturaOrcaGeInfo)

@@ -381,7 +381,7 @@ Public MustInherit Class _EventoREINFRendimentosExternos
 
     End Sub
 
-    Public Sub AddNew(ByVal objEventoREINFRendimentosExternosInfo As EventoREINFRendimentosExternosInfo)
+    Public Overloads Sub AddNew(ByVal objEventoREINFRendimentosExternosInfo As EventoREINFRendimentosExternosInfo)
 
         Try
             ValidaDados(objEventoREINFRendimentosExternosInfo)

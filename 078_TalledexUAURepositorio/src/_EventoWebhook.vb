@@ -314,7 +314,7 @@ Public MustInherit Class _EventoWebhook
 
         End Sub
 
-        Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Eq) As JoinCondition
+        Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition
             
             Dim joinCondition As JoinCondition
             
@@ -865,7 +865,7 @@ Public MustInherit Class _EventoWebhook
     ''' added. Only Evento_ewk and Descricao_ewk are copied. Codigo_ewk is the identity and is not
     ''' written here.
     ''' </summary>
-    Public Sub AddNew(ByVal objEventoWebhookInfo As EventoWebhookInfo)
+    Public Overloads Sub AddNew(ByVal objEventoWebhookInfo As EventoWebhookInfo)
 
         Try
             ValidaDados(objEventoWebhookInfo)

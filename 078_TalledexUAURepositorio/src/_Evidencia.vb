@@ -1037,7 +1037,7 @@ Public MustInherit Class _Evidencia
 		End Try
 	End Sub
 	
-       Public Sub AddNew(ByVal objEvidenciaInfo As EvidenciaInfo)
+       Public Overloads Sub AddNew(ByVal objEvidenciaInfo As EvidenciaInfo)
            Try
                Me.ValidaDados(objEvidenciaInfo)
                ' When rows are already loaded and a row with the same key is found, no new row is

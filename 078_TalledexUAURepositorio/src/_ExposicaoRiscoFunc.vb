@@ -1087,7 +1087,7 @@ Public MustInherit Class _ExposicaoRiscoFunc
             _joinparameter.JoinConditions.Clear()
         End Sub
 
-        Public Function AddJoinCondition(ByVal FromJoinClause as JoinClause , ByVal ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Eq) As JoinCondition
+        Public Function AddJoinCondition(ByVal FromJoinClause as JoinClause , ByVal ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition
             Dim Condition As JoinCondition
             Dim ColumnName As String
             ' With no source clause, the condition key is the bare column name. Otherwise it is

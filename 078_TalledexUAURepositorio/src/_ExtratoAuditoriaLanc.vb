@@ -650,7 +650,7 @@ Public MustInherit Class _ExtratoAuditoriaLanc
 	''' same three-part key is already loaded, that row is overwritten in place instead of a
 	''' second one being added. Only the in-memory row changes here, and no command runs.
 	''' </summary>
-	Public Sub AddNew(ByVal objExtratoAuditoriaLancInfo As ExtratoAuditoriaLancInfo)
+	Public Overloads Sub AddNew(ByVal objExtratoAuditoriaLancInfo As ExtratoAuditoriaLancInfo)
 
 		Try
 

@@ -600,7 +600,7 @@ Public MustInherit Class _FEstoque
         End Try
     End Sub
 
-    Public Sub AddNew(ByVal objFEstoqueInfo As FEstoqueInfo)
+    Public Overloads Sub AddNew(ByVal objFEstoqueInfo As FEstoqueInfo)
         Try
             ' VALIDA OS DADOS ANTES DE SALVAR..
             ValidaDados(objFEstoqueInfo)

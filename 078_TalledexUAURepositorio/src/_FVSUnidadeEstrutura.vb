@@ -2433,7 +2433,7 @@ Public MustInherit Class _FVSUnidadeEstrutura
         '''     com os valores a atualizar.</param>
         ''' <remarks>
         ''' </remarks>
-        Public Sub AddNew(ByVal objFVSUnidadeEstruturaInfo As FVSUnidadeEstruturaInfo)
+        Public Overloads Sub AddNew(ByVal objFVSUnidadeEstruturaInfo As FVSUnidadeEstruturaInfo)
             ' Validation runs before any row is added or moved to. A missing required field throws
             ' with the current row left as it was.
             Try

@@ -841,7 +841,7 @@ Public MustInherit Class _FaixaAprovDepartamento
         End Sub
 
         Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As UAUADODB.Parameter,
-        Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.EqualTo) As DAL.JoinCondition
+        Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As DAL.JoinCondition
             Dim joinCond As DAL.JoinCondition
             Dim key As String
             If FromJoinClause Is Nothing Then

@@ -1467,7 +1467,7 @@ Public MustInherit Class _FatorLocalizacaoCrd
     ''' place instead of duplicated. With no loaded rows a new row is always added. Validation runs
     ''' first, so missing required fields throw before any row is added or changed.
     ''' </summary>
-    Public Sub AddNew(ByVal objFatorLocalizacaoCrdInfo As FatorLocalizacaoCrdInfo)
+    Public Overloads Sub AddNew(ByVal objFatorLocalizacaoCrdInfo As FatorLocalizacaoCrdInfo)
         Try
             ValidaDados(objFatorLocalizacaoCrdInfo)
 		

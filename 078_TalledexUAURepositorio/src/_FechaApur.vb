@@ -2812,7 +2812,7 @@ Public MustInherit Class _FechaApur
         ''' </summary>
         Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, _
                                          ByVal ColumnParameter As Parameter, _
-                                         Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.EqualTo _
+                                         Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal _
                                          ) As JoinCondition
             Dim tableColumn As String
             If FromJoinClause Is Nothing Then

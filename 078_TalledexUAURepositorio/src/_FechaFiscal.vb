@@ -1241,7 +1241,7 @@ Public MustInherit Class _FechaFiscal
             _joinparameter.JoinConditions.Clear()
         End Sub
 
-        Public Function AddJoinCondition(FromJoinClause As _FechaFiscal.JoinClause, ColumnParameter As UAUADODB.Parameter, Optional Operand As WhereParameter.Operand = WhereParameter.Operand.EQ) As JoinCondition
+        Public Function AddJoinCondition(FromJoinClause As _FechaFiscal.JoinClause, ColumnParameter As UAUADODB.Parameter, Optional Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition
             Dim joinCD As JoinCondition
             Dim key As String
 

@@ -438,7 +438,7 @@ Public MustInherit Class _FechaFiscalBancoConta
 		End Try
 	End Sub
 	
-	Public Sub AddNew(ByVal objFechaFiscalBancoContaInfo As FechaFiscalBancoContaInfo)
+	Public Overloads Sub AddNew(ByVal objFechaFiscalBancoContaInfo As FechaFiscalBancoContaInfo)
 		Try
 			ValidaDados(objFechaFiscalBancoContaInfo)
 			'Valida se existe algum registro no Recordset

@@ -1118,7 +1118,7 @@ End Class
 		
 	End Sub
 	
-	Public Sub AddNew (ByVal objFluxoCxEstCapInfo As FluxoCxEstCapInfo)
+	Public Overloads Sub AddNew (ByVal objFluxoCxEstCapInfo As FluxoCxEstCapInfo)
 		
 		Try
 			

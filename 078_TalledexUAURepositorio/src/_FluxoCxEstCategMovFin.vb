@@ -716,7 +716,7 @@ Public MustInherit Class _FluxoCxEstCategMovFin
             Me._joinparameter.JoinConditions.Clear()
         End Sub
 
-        Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.AND_) As JoinCondition
+        Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition
             Dim fromColumn As String
             If FromJoinClause Is Nothing Then
                 fromColumn = ColumnParameter.Name.Replace("@", "")

@@ -399,7 +399,7 @@ Inherits SqlClientEntity
 	''' nothing is loaded or the key is not found, so calling this twice with one key does not
 	''' create two rows.
 	''' </summary>
-	Public Sub AddNew(ByVal objFormTipoPesqRegInfo As FormTipoPesqRegInfo)
+	Public Overloads Sub AddNew(ByVal objFormTipoPesqRegInfo As FormTipoPesqRegInfo)
 		Try
 			Me.ValidaDados(objFormTipoPesqRegInfo)
 			If Not Me.RowCount = 0 Then

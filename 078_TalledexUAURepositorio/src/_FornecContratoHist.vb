@@ -919,7 +919,7 @@ Public MustInherit Class _FornecContratoHist
        ''' assignments below overwrite that row instead of adding a duplicate. If nothing is
        ''' loaded, a new row is always added.
        ''' </summary>
-       Public Sub AddNew(ByVal objFornecContratoHistInfo As FornecContratoHistInfo)
+       Public Overloads Sub AddNew(ByVal objFornecContratoHistInfo As FornecContratoHistInfo)
            Try
 
                ValidaDados(objFornecContratoHistInfo)

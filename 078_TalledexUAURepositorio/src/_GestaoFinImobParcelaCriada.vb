@@ -3262,7 +3262,7 @@ Public MustInherit Class _GestaoFinImobParcelaCriada
     ''' same primary key, that row is overwritten in place. Otherwise a new row is added. ID_gfpc is
     ''' never copied from the info, so a new row has no identity until the insert assigns one.
     ''' </summary>
-    Public Sub AddNew(ByVal objGestaoFinImobParcelaCriadaInfo As GestaoFinImobParcelaCriadaInfo)
+    Public Overloads Sub AddNew(ByVal objGestaoFinImobParcelaCriadaInfo As GestaoFinImobParcelaCriadaInfo)
 
         Try
 

@@ -1840,7 +1840,7 @@ Public MustInherit Class _GestaoFinImobParcelaCriadaEmAberto
 
         Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, _
                         ByVal ColumnParameter As UAUADODB.Parameter, _
-                        Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.CF_Igual) As JoinCondition
+                        Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition
 
             Dim columnName As String
             Dim joinCondition As JoinCondition

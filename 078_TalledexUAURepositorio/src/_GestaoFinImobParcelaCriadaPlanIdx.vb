@@ -653,7 +653,7 @@ Public MustInherit Class _GestaoFinImobParcelaCriadaPlanIdx
 
     End Sub
 
-    Public Sub AddNew(ByVal objGestaoFinImobParcelaCriadaPlanIdxInfo As GestaoFinImobParcelaCriadaPlanIdxInfo)
+    Public Overloads Sub AddNew(ByVal objGestaoFinImobParcelaCriadaPlanIdxInfo As GestaoFinImobParcelaCriadaPlanIdxInfo)
         Try
 
             ValidaDados(objGestaoFinImobParcelaCriadaPlanIdxInfo)

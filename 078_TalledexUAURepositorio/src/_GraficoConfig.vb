@@ -1247,7 +1247,7 @@ Public MustInherit Class _GraficoConfig
 		''' <param name="FromJoinClause">The JoinClause object that is 'on the left side of the join'. If null, the 'parent' is inferred.</param>
 		''' <param name="ColumnParameter">The parameter that should be used for the join.</param>
 		''' <param name="Operand">Enum that specifies if it is an AND or OR operand.</param>			
-		Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.AND_Nenhum) As JoinCondition
+		Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition
 
 			Dim columnOfJoinedModel As String
 			' With no FromJoinClause the key is the bare column name, e.g. "NumEtc_gfc". Otherwise

@@ -957,7 +957,7 @@ End Sub
 ''' through the entity's properties without adding a row. With no rows loaded, a row is always
 ''' added.
 ''' </summary>
-Public Sub AddNew(ByVal objGrauInstrucaoInfo As GrauInstrucaoInfo)
+Public Overloads Sub AddNew(ByVal objGrauInstrucaoInfo As GrauInstrucaoInfo)
     
     Try
         

@@ -1028,7 +1028,7 @@ Public MustInherit Class _GrupoExposicaoAgentesNoc
     ''' there is one. Validation runs first, so invalid input throws before any row is added or
     ''' the cursor moves.
     ''' </summary>
-    Public Sub AddNew(ByVal objGrupoExposicaoAgentesNocInfo As GrupoExposicaoAgentesNocInfo)
+    Public Overloads Sub AddNew(ByVal objGrupoExposicaoAgentesNocInfo As GrupoExposicaoAgentesNocInfo)
         Try
             ValidaDados(objGrupoExposicaoAgentesNocInfo)
 

@@ -859,7 +859,7 @@ Public MustInherit Class _GrupoPatrimonio
 		End Try
 	End Sub
 
-    Public Sub AddNew(ByVal objGrupoPatrimonioInfo as GrupoPatrimonioInfo )
+    Public Overloads Sub AddNew(ByVal objGrupoPatrimonioInfo as GrupoPatrimonioInfo )
 		Try
 			ValidaDados(objGrupoPatrimonioInfo)
 			' When rows are already loaded, a new row is added only if no row with this key is

@@ -963,7 +963,7 @@ End Class
 	''' <summary>
 	''' Validation runs before any row is added, so invalid input leaves the row set unchanged.
 	''' </summary>
-	Public Sub AddNew(objGrupoRelacionamentoInfo As GrupoRelacionamentoInfo)
+	Public Overloads Sub AddNew(objGrupoRelacionamentoInfo As GrupoRelacionamentoInfo)
         Try
 		    ValidaDados(objGrupoRelacionamentoInfo)
             ' When rows are loaded, a row with the same key is searched for first. A new row is

@@ -929,7 +929,7 @@ Public MustInherit Class _GruposDeObraPlanejamentos
     ''' When rows are loaded and a row with this key is found, no new row is added and the
     ''' assignments below overwrite that row. With no rows loaded, a new row is always added.
     ''' </summary>
-    Public Sub AddNew(ByVal objGruposDeObraPlanejamentosInfo As GruposDeObraPlanejamentosInfo)
+    Public Overloads Sub AddNew(ByVal objGruposDeObraPlanejamentosInfo As GruposDeObraPlanejamentosInfo)
         
         Try
             ValidaDados(objGruposDeObraPlanejamentosInfo)

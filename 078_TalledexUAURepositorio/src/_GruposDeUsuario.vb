@@ -920,7 +920,7 @@ End Sub
 #End Region
 
 #Region "AddNew"
-Public Sub AddNew(objGruposDeUsuarioInfo As GruposDeUsuarioInfo )
+Public Overloads Sub AddNew(objGruposDeUsuarioInfo As GruposDeUsuarioInfo )
     Try
         ValidaDados(objGruposDeUsuarioInfo)
 

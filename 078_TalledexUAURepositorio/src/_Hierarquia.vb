@@ -1096,7 +1096,7 @@ Public MustInherit Class _Hierarquia
 		''' existing condition with the same field text is returned instead of a new one being
 		''' added.
 		''' </summary>
-		Public Function AddJoinCondition(FromJoinClause As JoinClause, ColumnParameter As UAUADODB.Parameter, Optional Operand As WhereParameter.Operand = WhereParameter.Operand._Equal) As JoinCondition
+		Public Function AddJoinCondition(FromJoinClause As JoinClause, ColumnParameter As UAUADODB.Parameter, Optional Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition
 			Dim Field As String
 
 			If (FromJoinClause Is Nothing) Then

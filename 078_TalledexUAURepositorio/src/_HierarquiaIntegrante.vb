@@ -412,7 +412,7 @@ Public MustInherit Class _HierarquiaIntegrante
 	''' is overwritten in place. Otherwise, and always when no rows are loaded, a new row is
 	''' added.
 	''' </summary>
-	Public Sub AddNew(ByVal objHierarquiaIntegranteInfo As HierarquiaIntegranteInfo)
+	Public Overloads Sub AddNew(ByVal objHierarquiaIntegranteInfo As HierarquiaIntegranteInfo)
 		Try
           	
            	ValidaDados(objHierarquiaIntegranteInfo)

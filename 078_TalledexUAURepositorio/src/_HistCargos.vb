@@ -1292,7 +1292,7 @@ Public MustInherit Class _HistCargos
     ''' The required-field check runs before any row is added or changed, so a failed check leaves
     ''' the rows untouched.
     ''' </summary>
-    Public Sub AddNew(ByVal objHistCargosInfo As HistCargosInfo)
+    Public Overloads Sub AddNew(ByVal objHistCargosInfo As HistCargosInfo)
         Dim FoiInserido As Boolean
         Try
             ValidaDados(objHistCargosInfo)

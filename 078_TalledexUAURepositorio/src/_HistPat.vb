@@ -1615,7 +1615,7 @@ Public MustInherit Class _HistPat
         ''' Adds a Foreingkey COLUMN JoinCondition to current JoinClause object <see cref="JoinCondition"/>
         ''' </summary>
         Public Function AddJoinCondition(ByVal FromJoinClause as JoinClause, ByVal ColumnParameter As Parameter _
-                            , Optional ByVal Operand as WhereParameter.Operand = WhereParameter.Operand.EqualTo _
+                            , Optional ByVal Operand as WhereParameter.Operand = WhereParameter.Operand.Equal _
                          ) as JoinCondition
                          
             Dim CompleteColumnName As String

@@ -1329,7 +1329,7 @@ End Class
 
 #End Region
 
-    Public Sub AddNew(ByVal objHistProcContabilProuauEmpresaInfo As HistProcContabilProuauEmpresaInfo)
+    Public Overloads Sub AddNew(ByVal objHistProcContabilProuauEmpresaInfo As HistProcContabilProuauEmpresaInfo)
 	
 		Try			
 			

@@ -601,7 +601,7 @@ Public MustInherit Class _HistoricoArquivoVinculado
 
     End Sub
 
-    Public Sub AddNew(ByVal objHistoricoArquivoVinculadoInfo As HistoricoArquivoVinculadoInfo)
+    Public Overloads Sub AddNew(ByVal objHistoricoArquivoVinculadoInfo As HistoricoArquivoVinculadoInfo)
         Try
             Me.ValidaDados(objHistoricoArquivoVinculadoInfo)
 

@@ -717,7 +717,7 @@ Public MustInherit Class _HistoricoDVQ
        ''' Adds or overwrites a row in the loaded recordset only. Writing it to the database is
        ''' left to a later save.
        ''' </summary>
-       Public Sub AddNew(ByVal objHistoricoDVQInfo As HistoricoDVQInfo)
+       Public Overloads Sub AddNew(ByVal objHistoricoDVQInfo As HistoricoDVQInfo)
 
            Try
 

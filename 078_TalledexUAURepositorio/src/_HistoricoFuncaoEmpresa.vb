@@ -1882,7 +1882,7 @@ Public MustInherit Class _HistoricoFuncaoEmpresa
     ''' place and no second row is added. With no rows loaded, a new row is always added.
     ''' Num_HFunEmp is never copied, leaving the key to the identity column.
     ''' </summary>
-    Public Sub AddNew(ByVal objHistoricoFuncaoEmpresaInfo As HistoricoFuncaoEmpresaInfo)
+    Public Overloads Sub AddNew(ByVal objHistoricoFuncaoEmpresaInfo As HistoricoFuncaoEmpresaInfo)
         Try
 
 			' Validation runs before any row is added, so rejected data leaves the rowset without

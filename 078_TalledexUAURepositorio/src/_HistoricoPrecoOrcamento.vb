@@ -1629,7 +1629,7 @@ Public MustInherit Class _HistoricoPrecoOrcamento
     ''' the same key is already loaded, that row is overwritten in place. Otherwise a new row is
     ''' added.
     ''' </summary>
-    Public Sub AddNew(ByVal objHistoricoPrecoOrcamentoInfo As HistoricoPrecoOrcamentoInfo)
+    Public Overloads Sub AddNew(ByVal objHistoricoPrecoOrcamentoInfo As HistoricoPrecoOrcamentoInfo)
         Try
 
             ValidaDados(objHistoricoPrecoOrcamentoInfo)

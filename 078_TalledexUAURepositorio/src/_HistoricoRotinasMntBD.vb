@@ -872,7 +872,7 @@ Public MustInherit Class _HistoricoRotinasMntBD
 	''' added; otherwise the fields are written to the row the lookup left current, so the same
 	''' key does not yield two loaded rows. With no rows loaded, a row is always added.
 	''' </summary>
-	Public Sub AddNew(objHistoricoRotinasMntBDInfo as HistoricoRotinasMntBDInfo)
+	Public Overloads Sub AddNew(objHistoricoRotinasMntBDInfo as HistoricoRotinasMntBDInfo)
 
 		Try
 			ValidaDados(objHistoricoRotinasMntBDInfo)

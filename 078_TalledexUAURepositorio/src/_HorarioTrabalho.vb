@@ -1407,7 +1407,7 @@ Public MustInherit Class _HorarioTrabalho
     ''' if one matches, that row's fields are overwritten in place. With zero rows a new row is
     ''' always appended. Num_HorTr is never assigned here.
     ''' </summary>
-    Public Sub AddNew(objHorarioTrabalhoInfo As HorarioTrabalhoInfo)
+    Public Overloads Sub AddNew(objHorarioTrabalhoInfo As HorarioTrabalhoInfo)
         Try
             Dim Registros As Integer
             ValidaDados(objHorarioTrabalhoInfo)

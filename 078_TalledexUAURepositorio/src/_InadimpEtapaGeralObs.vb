@@ -919,7 +919,7 @@ Public MustInherit Class _InadimpEtapaGeralObs
 		End Try
 	End sub
 
-	Public Sub AddNew(objInadimpEtapaGeralObsInfo as InadimpEtapaGeralObsInfo)
+	Public Overloads Sub AddNew(objInadimpEtapaGeralObsInfo as InadimpEtapaGeralObsInfo)
 		try
 			ValidaDados(objInadimpEtapaGeralObsInfo)
 			' With rows already loaded, a row holding the same key is searched for first. When one

@@ -552,7 +552,7 @@ Public MustInherit Class _InconsistenciasDeTela
 	''' that row becomes current and is overwritten. A new row is added only when there are no rows
 	''' or the key is not found.
 	''' </summary>
-	Public Sub AddNew(objInconsistenciasDeTelaInfo As InconsistenciasDeTelaInfo)
+	Public Overloads Sub AddNew(objInconsistenciasDeTelaInfo As InconsistenciasDeTelaInfo)
 		Try	
 			ValidaDados(objInconsistenciasDeTelaInfo)
 

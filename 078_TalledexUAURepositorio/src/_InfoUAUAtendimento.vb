@@ -466,7 +466,7 @@ Private Sub ValidaDadosNotNull(Byval objInfoUAUAtendimentoInfo as InfoUAUAtendim
 	End Try
 End Sub
 #Region "GravarInfo"
-Public Sub AddNew(Byval objInfoUAUAtendimentoInfo as InfoUAUAtendimentoInfo)
+Public Overloads Sub AddNew(Byval objInfoUAUAtendimentoInfo as InfoUAUAtendimentoInfo)
 	Try
 		ValidaDados(objInfoUAUAtendimentoInfo)
 

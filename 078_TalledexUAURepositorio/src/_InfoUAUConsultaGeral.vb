@@ -312,7 +312,7 @@ Public MustInherit Class _InfoUAUConsultaGeral
 
 
     'A Chave Primaria não pode ser de autoincremento
-    Public Sub AddNew(ByVal objInfoUAUConsultaGeralInfo As InfoUAUConsultaGeralInfo)
+    Public Overloads Sub AddNew(ByVal objInfoUAUConsultaGeralInfo As InfoUAUConsultaGeralInfo)
         Try
             ValidaDados(objInfoUAUConsultaGeralInfo)
 

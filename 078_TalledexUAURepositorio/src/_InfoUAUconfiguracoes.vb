@@ -738,7 +738,7 @@ Public MustInherit Class _InfoUAUconfiguracoes
 
     End Sub
 
-    Public Sub AddNew(ByVal objInfoUAUconfiguracoesInfo As InfoUAUconfiguracoesInfo)
+    Public Overloads Sub AddNew(ByVal objInfoUAUconfiguracoesInfo As InfoUAUconfiguracoesInfo)
 
         Try
             Me.ValidaDados(objInfoUAUconfiguracoesInfo)

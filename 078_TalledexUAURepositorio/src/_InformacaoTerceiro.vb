@@ -973,7 +973,7 @@ End Sub
 ''' <summary>
 ''' Validates first, so nothing is positioned or modified when a required column is missing.
 ''' </summary>
-Public Sub AddNew( objInformacaoTerceiroInfo As InformacaoTerceiroInfo)
+Public Overloads Sub AddNew( objInformacaoTerceiroInfo As InformacaoTerceiroInfo)
 	Try
 		
 		ValidaDados (objInformacaoTerceiroInfo)

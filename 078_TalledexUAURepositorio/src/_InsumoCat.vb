@@ -322,7 +322,7 @@ Public MustInherit Class _InsumoCat
 		End Try		
 	End Sub
 	
-	Public Sub AddNew(objInsumoCatInfo As InsumoCatInfo)
+	Public Overloads Sub AddNew(objInsumoCatInfo As InsumoCatInfo)
 		Try
 			Me.ValidaDados(objInsumoCatInfo)
 

@@ -565,7 +565,7 @@ Public MustInherit Class _InsumoFechado
 
 
     ''' <param name='objInsumoFechadoInfo'>Entidade a ser validada</param>
-    Public Sub AddNew(ByVal objInsumoFechadoInfo As InsumoFechadoInfo)
+    Public Overloads Sub AddNew(ByVal objInsumoFechadoInfo As InsumoFechadoInfo)
         ' Validation runs first, so a record missing a required field throws before any row is
         ' added or changed.
         Try

@@ -523,7 +523,7 @@ Public MustInherit Class _InsumoOrcaGe
 #End Region
 
 #Region "AddNew"        
-	Public Sub AddNew(ByVal objInsumoOrcaGeInfo As InsumoOrcaGeInfo) 
+	Public Overloads Sub AddNew(ByVal objInsumoOrcaGeInfo As InsumoOrcaGeInfo) 
     
         Try
  

@@ -30,7 +30,7 @@ Partial Public MustInherit Class _InsumosGeral
                         ' Nothing and "InsumosGeral" without the leading underscore of this
                         ' class name. Only a condition created here gets these values; one
                         ' already in the clause is returned as it stands.
-                        Dim param As Talledex.UAU.DAL.JoinCondition = New Talledex.UAU.DAL.JoinCondition("TPagto_ins", _InsumosGeral.Parameters.TPagto_ins, "", Talledex.UAU.DAL.WhereParameter.Operand.And_, False, Nothing, "InsumosGeral")
+                        Dim param As Talledex.UAU.DAL.JoinCondition = New Talledex.UAU.DAL.JoinCondition("TPagto_ins", _InsumosGeral.Parameters.TPagto_ins, "", Talledex.UAU.DAL.WhereParameter.Operand.Equal, False, Nothing, "InsumosGeral")
                         Me._clause.AddJoinCondition(param)
 
                         Return param
@@ -47,7 +47,7 @@ Partial Public MustInherit Class _InsumosGeral
                     If Me._clause.JoinConditions.ContainsKey("Categ_ins") Then
                         Return Me._clause.JoinConditions("Categ_ins")
                     Else
-                        Dim param As Talledex.UAU.DAL.JoinCondition = New Talledex.UAU.DAL.JoinCondition("Categ_ins", _InsumosGeral.Parameters.Categ_ins, "", Talledex.UAU.DAL.WhereParameter.Operand.And_, False, Nothing, "InsumosGeral")
+                        Dim param As Talledex.UAU.DAL.JoinCondition = New Talledex.UAU.DAL.JoinCondition("Categ_ins", _InsumosGeral.Parameters.Categ_ins, "", Talledex.UAU.DAL.WhereParameter.Operand.Equal, False, Nothing, "InsumosGeral")
                         Me._clause.AddJoinCondition(param)
 
                         Return param
@@ -64,7 +64,7 @@ Partial Public MustInherit Class _InsumosGeral
                     If Me._clause.JoinConditions.ContainsKey("G1G2_ins") Then
                         Return Me._clause.JoinConditions("G1G2_ins")
                     Else
-                        Dim param As Talledex.UAU.DAL.JoinCondition = New Talledex.UAU.DAL.JoinCondition("G1G2_ins", _InsumosGeral.Parameters.G1G2_ins, "", Talledex.UAU.DAL.WhereParameter.Operand.And_, False, Nothing, "InsumosGeral")
+                        Dim param As Talledex.UAU.DAL.JoinCondition = New Talledex.UAU.DAL.JoinCondition("G1G2_ins", _InsumosGeral.Parameters.G1G2_ins, "", Talledex.UAU.DAL.WhereParameter.Operand.Equal, False, Nothing, "InsumosGeral")
                         Me._clause.AddJoinCondition(param)
 
                         Return param
@@ -80,7 +80,7 @@ Partial Public MustInherit Class _InsumosGeral
                     If Me._clause.JoinConditions.ContainsKey("Cap_ins") Then
                         Return Me._clause.JoinConditions("Cap_ins")
                     Else
-                        Dim param As Talledex.UAU.DAL.JoinCondition = New Talledex.UAU.DAL.JoinCondition("Cap_ins", _InsumosGeral.Parameters.Cap_ins, "", Talledex.UAU.DAL.WhereParameter.Operand.And_, False, Nothing, "InsumosGeral")
+                        Dim param As Talledex.UAU.DAL.JoinCondition = New Talledex.UAU.DAL.JoinCondition("Cap_ins", _InsumosGeral.Parameters.Cap_ins, "", Talledex.UAU.DAL.WhereParameter.Operand.Equal, False, Nothing, "InsumosGeral")
                         Me._clause.AddJoinCondition(param)
 
                         Return param
@@ -96,7 +96,7 @@ Partial Public MustInherit Class _InsumosGeral
                     If Me._clause.JoinConditions.ContainsKey("Mao_ins") Then
                         Return Me._clause.JoinConditions("Mao_ins")
                     Else
-                        Dim param As Talledex.UAU.DAL.JoinCondition = New Talledex.UAU.DAL.JoinCondition("Mao_ins", _InsumosGeral.Parameters.Mao_ins, "", Talledex.UAU.DAL.WhereParameter.Operand.And_, False, Nothing, "InsumosGeral")
+                        Dim param As Talledex.UAU.DAL.JoinCondition = New Talledex.UAU.DAL.JoinCondition("Mao_ins", _InsumosGeral.Parameters.Mao_ins, "", Talledex.UAU.DAL.WhereParameter.Operand.Equal, False, Nothing, "InsumosGeral")
                         Me._clause.AddJoinCondition(param)
 
                         Return param
@@ -112,7 +112,7 @@ Partial Public MustInherit Class _InsumosGeral
                     If Me._clause.JoinConditions.ContainsKey("Encargo_ins") Then
                         Return Me._clause.JoinConditions("Encargo_ins")
                     Else
-                        Dim param As Talledex.UAU.DAL.JoinCondition = New Talledex.UAU.DAL.JoinCondition("Encargo_ins", _InsumosGeral.Parameters.Encargo_ins, "", Talledex.UAU.DAL.WhereParameter.Operand.And_, False, Nothing, "InsumosGeral")
+                        Dim param As Talledex.UAU.DAL.JoinCondition = New Talledex.UAU.DAL.JoinCondition("Encargo_ins", _InsumosGeral.Parameters.Encargo_ins, "", Talledex.UAU.DAL.WhereParameter.Operand.Equal, False, Nothing, "InsumosGeral")
                         Me._clause.AddJoinCondition(param)
 
                         Return param
@@ -129,7 +129,7 @@ Partial Public MustInherit Class _InsumosGeral
                     If Me._clause.JoinConditions.ContainsKey("Tcompra_ins") Then
                         Return Me._clause.JoinConditions("Tcompra_ins")
                     Else
-                        Dim param As Talledex.UAU.DAL.JoinCondition = New Talledex.UAU.DAL.JoinCondition("Tcompra_ins", _InsumosGeral.Parameters.Tcompra_ins, "", Talledex.UAU.DAL.WhereParameter.Operand.And_, False, Nothing, "InsumosGeral")
+                        Dim param As Talledex.UAU.DAL.JoinCondition = New Talledex.UAU.DAL.JoinCondition("Tcompra_ins", _InsumosGeral.Parameters.Tcompra_ins, "", Talledex.UAU.DAL.WhereParameter.Operand.Equal, False, Nothing, "InsumosGeral")
                         Me._clause.AddJoinCondition(param)
 
                         Return param
@@ -145,7 +145,7 @@ Partial Public MustInherit Class _InsumosGeral
                     If Me._clause.JoinConditions.ContainsKey("NTVenc_ins") Then
                         Return Me._clause.JoinConditions("NTVenc_ins")
                     Else
-                        Dim param As Talledex.UAU.DAL.JoinCondition = New Talledex.UAU.DAL.JoinCondition("NTVenc_ins", _InsumosGeral.Parameters.NTVenc_ins, "", Talledex.UAU.DAL.WhereParameter.Operand.And_, False, Nothing, "InsumosGeral")
+                        Dim param As Talledex.UAU.DAL.JoinCondition = New Talledex.UAU.DAL.JoinCondition("NTVenc_ins", _InsumosGeral.Parameters.NTVenc_ins, "", Talledex.UAU.DAL.WhereParameter.Operand.Equal, False, Nothing, "InsumosGeral")
                         Me._clause.AddJoinCondition(param)
 
                         Return param
@@ -161,7 +161,7 @@ Partial Public MustInherit Class _InsumosGeral
                     If Me._clause.JoinConditions.ContainsKey("Tipo_ins") Then
                         Return Me._clause.JoinConditions("Tipo_ins")
                     Else
-                        Dim param As Talledex.UAU.DAL.JoinCondition = New Talledex.UAU.DAL.JoinCondition("Tipo_ins", _InsumosGeral.Parameters.Tipo_ins, "", Talledex.UAU.DAL.WhereParameter.Operand.And_, False, Nothing, "InsumosGeral")
+                        Dim param As Talledex.UAU.DAL.JoinCondition = New Talledex.UAU.DAL.JoinCondition("Tipo_ins", _InsumosGeral.Parameters.Tipo_ins, "", Talledex.UAU.DAL.WhereParameter.Operand.Equal, False, Nothing, "InsumosGeral")
                         Me._clause.AddJoinCondition(param)
 
                         Return param
@@ -177,7 +177,7 @@ Partial Public MustInherit Class _InsumosGeral
                     If Me._clause.JoinConditions.ContainsKey("NCompra_ins") Then
                         Return Me._clause.JoinConditions("NCompra_ins")
                     Else
-                        Dim param As Talledex.UAU.DAL.JoinCondition = New Talledex.UAU.DAL.JoinCondition("NCompra_ins", _InsumosGeral.Parameters.NCompra_ins, "", Talledex.UAU.DAL.WhereParameter.Operand.And_, False, Nothing, "InsumosGeral")
+                        Dim param As Talledex.UAU.DAL.JoinCondition = New Talledex.UAU.DAL.JoinCondition("NCompra_ins", _InsumosGeral.Parameters.NCompra_ins, "", Talledex.UAU.DAL.WhereParameter.Operand.Equal, False, Nothing, "InsumosGeral")
                         Me._clause.AddJoinCondition(param)
 
                         Return param
@@ -194,7 +194,7 @@ Partial Public MustInherit Class _InsumosGeral
                     If Me._clause.JoinConditions.ContainsKey("DtVenc_ins") Then
                         Return Me._clause.JoinConditions("DtVenc_ins")
                     Else
-                        Dim param As Talledex.UAU.DAL.JoinCondition = New Talledex.UAU.DAL.JoinCondition("DtVenc_ins", _InsumosGeral.Parameters.DtVenc_ins, "", Talledex.UAU.DAL.WhereParameter.Operand.And_, False, Nothing, "InsumosGeral")
+                        Dim param As Talledex.UAU.DAL.JoinCondition = New Talledex.UAU.DAL.JoinCondition("DtVenc_ins", _InsumosGeral.Parameters.DtVenc_ins, "", Talledex.UAU.DAL.WhereParameter.Operand.Equal, False, Nothing, "InsumosGeral")
                         Me._clause.AddJoinCondition(param)
 
                         Return param
@@ -210,7 +210,7 @@ Partial Public MustInherit Class _InsumosGeral
                     If Me._clause.JoinConditions.ContainsKey("DataCad_ins") Then
                         Return Me._clause.JoinConditions("DataCad_ins")
                     Else
-                        Dim param As Talledex.UAU.DAL.JoinCondition = New Talledex.UAU.DAL.JoinCondition("DataCad_ins", _InsumosGeral.Parameters.DataCad_ins, "", Talledex.UAU.DAL.WhereParameter.Operand.And_, False, Nothing, "InsumosGeral")
+                        Dim param As Talledex.UAU.DAL.JoinCondition = New Talledex.UAU.DAL.JoinCondition("DataCad_ins", _InsumosGeral.Parameters.DataCad_ins, "", Talledex.UAU.DAL.WhereParameter.Operand.Equal, False, Nothing, "InsumosGeral")
                         Me._clause.AddJoinCondition(param)
 
                         Return param
@@ -226,7 +226,7 @@ Partial Public MustInherit Class _InsumosGeral
                     If Me._clause.JoinConditions.ContainsKey("DataAlt_ins") Then
                         Return Me._clause.JoinConditions("DataAlt_ins")
                     Else
-                        Dim param As Talledex.UAU.DAL.JoinCondition = New Talledex.UAU.DAL.JoinCondition("DataAlt_ins", _InsumosGeral.Parameters.DataAlt_ins, "", Talledex.UAU.DAL.WhereParameter.Operand.And_, False, Nothing, "InsumosGeral")
+                        Dim param As Talledex.UAU.DAL.JoinCondition = New Talledex.UAU.DAL.JoinCondition("DataAlt_ins", _InsumosGeral.Parameters.DataAlt_ins, "", Talledex.UAU.DAL.WhereParameter.Operand.Equal, False, Nothing, "InsumosGeral")
                         Me._clause.AddJoinCondition(param)
 
                         Return param
@@ -242,7 +242,7 @@ Partial Public MustInherit Class _InsumosGeral
                     If Me._clause.JoinConditions.ContainsKey("UsrAlt_ins") Then
                         Return Me._clause.JoinConditions("UsrAlt_ins")
                     Else
-                        Dim param As Talledex.UAU.DAL.JoinCondition = New Talledex.UAU.DAL.JoinCondition("UsrAlt_ins", _InsumosGeral.Parameters.UsrAlt_ins, "", Talledex.UAU.DAL.WhereParameter.Operand.And_, False, Nothing, "InsumosGeral")
+                        Dim param As Talledex.UAU.DAL.JoinCondition = New Talledex.UAU.DAL.JoinCondition("UsrAlt_ins", _InsumosGeral.Parameters.UsrAlt_ins, "", Talledex.UAU.DAL.WhereParameter.Operand.Equal, False, Nothing, "InsumosGeral")
                         Me._clause.AddJoinCondition(param)
 
                         Return param
@@ -258,7 +258,7 @@ Partial Public MustInherit Class _InsumosGeral
                     If Me._clause.JoinConditions.ContainsKey("Anexos_ins") Then
                         Return Me._clause.JoinConditions("Anexos_ins")
                     Else
-                        Dim param As Talledex.UAU.DAL.JoinCondition = New Talledex.UAU.DAL.JoinCondition("Anexos_ins", _InsumosGeral.Parameters.Anexos_ins, "", Talledex.UAU.DAL.WhereParameter.Operand.And_, False, Nothing, "InsumosGeral")
+                        Dim param As Talledex.UAU.DAL.JoinCondition = New Talledex.UAU.DAL.JoinCondition("Anexos_ins", _InsumosGeral.Parameters.Anexos_ins, "", Talledex.UAU.DAL.WhereParameter.Operand.Equal, False, Nothing, "InsumosGeral")
                         Me._clause.AddJoinCondition(param)
 
                         Return param
@@ -275,7 +275,7 @@ Partial Public MustInherit Class _InsumosGeral
                     If Me._clause.JoinConditions.ContainsKey("CodTipoNet_ins") Then
                         Return Me._clause.JoinConditions("CodTipoNet_ins")
                     Else
-                        Dim param As Talledex.UAU.DAL.JoinCondition = New Talledex.UAU.DAL.JoinCondition("CodTipoNet_ins", _InsumosGeral.Parameters.CodTipoNet_ins, "", Talledex.UAU.DAL.WhereParameter.Operand.And_, False, Nothing, "InsumosGeral")
+                        Dim param As Talledex.UAU.DAL.JoinCondition = New Talledex.UAU.DAL.JoinCondition("CodTipoNet_ins", _InsumosGeral.Parameters.CodTipoNet_ins, "", Talledex.UAU.DAL.WhereParameter.Operand.Equal, False, Nothing, "InsumosGeral")
                         Me._clause.AddJoinCondition(param)
 
                         Return param
@@ -291,7 +291,7 @@ Partial Public MustInherit Class _InsumosGeral
                     If Me._clause.JoinConditions.ContainsKey("CodDeprec_ins") Then
                         Return Me._clause.JoinConditions("CodDeprec_ins")
                     Else
-                        Dim param As Talledex.UAU.DAL.JoinCondition = New Talledex.UAU.DAL.JoinCondition("CodDeprec_ins", _InsumosGeral.Parameters.CodDeprec_ins, "", Talledex.UAU.DAL.WhereParameter.Operand.And_, False, Nothing, "InsumosGeral")
+                        Dim param As Talledex.UAU.DAL.JoinCondition = New Talledex.UAU.DAL.JoinCondition("CodDeprec_ins", _InsumosGeral.Parameters.CodDeprec_ins, "", Talledex.UAU.DAL.WhereParameter.Operand.Equal, False, Nothing, "InsumosGeral")
                         Me._clause.AddJoinCondition(param)
 
                         Return param
@@ -309,7 +309,7 @@ Partial Public MustInherit Class _InsumosGeral
                     If Me._clause.JoinConditions.ContainsKey("CodGrupo_Ins") Then
                         Return Me._clause.JoinConditions("CodGrupo_Ins")
                     Else
-                        Dim param As Talledex.UAU.DAL.JoinCondition = New Talledex.UAU.DAL.JoinCondition("CodGrupo_Ins", _InsumosGeral.Parameters.CodGrupo_Ins, "", Talledex.UAU.DAL.WhereParameter.Operand.And_, False, Nothing, "InsumosGeral")
+                        Dim param As Talledex.UAU.DAL.JoinCondition = New Talledex.UAU.DAL.JoinCondition("CodGrupo_Ins", _InsumosGeral.Parameters.CodGrupo_Ins, "", Talledex.UAU.DAL.WhereParameter.Operand.Equal, False, Nothing, "InsumosGeral")
                         Me._clause.AddJoinCondition(param)
 
                         Return param
@@ -326,7 +326,7 @@ Partial Public MustInherit Class _InsumosGeral
                     If Me._clause.JoinConditions.ContainsKey("Patrimonio_Ins") Then
                         Return Me._clause.JoinConditions("Patrimonio_Ins")
                     Else
-                        Dim param As Talledex.UAU.DAL.JoinCondition = New Talledex.UAU.DAL.JoinCondition("Patrimonio_Ins", _InsumosGeral.Parameters.Patrimonio_Ins, "", Talledex.UAU.DAL.WhereParameter.Operand.And_, False, Nothing, "InsumosGeral")
+                        Dim param As Talledex.UAU.DAL.JoinCondition = New Talledex.UAU.DAL.JoinCondition("Patrimonio_Ins", _InsumosGeral.Parameters.Patrimonio_Ins, "", Talledex.UAU.DAL.WhereParameter.Operand.Equal, False, Nothing, "InsumosGeral")
                         Me._clause.AddJoinCondition(param)
 
                         Return param
@@ -342,7 +342,7 @@ Partial Public MustInherit Class _InsumosGeral
                     If Me._clause.JoinConditions.ContainsKey("Preco_ins") Then
                         Return Me._clause.JoinConditions("Preco_ins")
                     Else
-                        Dim param As Talledex.UAU.DAL.JoinCondition = New Talledex.UAU.DAL.JoinCondition("Preco_ins", _InsumosGeral.Parameters.Preco_ins, "", Talledex.UAU.DAL.WhereParameter.Operand.And_, False, Nothing, "InsumosGeral")
+                        Dim param As Talledex.UAU.DAL.JoinCondition = New Talledex.UAU.DAL.JoinCondition("Preco_ins", _InsumosGeral.Parameters.Preco_ins, "", Talledex.UAU.DAL.WhereParameter.Operand.Equal, False, Nothing, "InsumosGeral")
                         Me._clause.AddJoinCondition(param)
 
                         Return param
@@ -359,7 +359,7 @@ Partial Public MustInherit Class _InsumosGeral
                     If Me._clause.JoinConditions.ContainsKey("Dtcot_ins") Then
                         Return Me._clause.JoinConditions("Dtcot_ins")
                     Else
-                        Dim param As Talledex.UAU.DAL.JoinCondition = New Talledex.UAU.DAL.JoinCondition("Dtcot_ins", _InsumosGeral.Parameters.Dtcot_ins, "", Talledex.UAU.DAL.WhereParameter.Operand.And_, False, Nothing, "InsumosGeral")
+                        Dim param As Talledex.UAU.DAL.JoinCondition = New Talledex.UAU.DAL.JoinCondition("Dtcot_ins", _InsumosGeral.Parameters.Dtcot_ins, "", Talledex.UAU.DAL.WhereParameter.Operand.Equal, False, Nothing, "InsumosGeral")
                         Me._clause.AddJoinCondition(param)
 
                         Return param
@@ -375,7 +375,7 @@ Partial Public MustInherit Class _InsumosGeral
                     If Me._clause.JoinConditions.ContainsKey("Moeda_ins") Then
                         Return Me._clause.JoinConditions("Moeda_ins")
                     Else
-                        Dim param As Talledex.UAU.DAL.JoinCondition = New Talledex.UAU.DAL.JoinCondition("Moeda_ins", _InsumosGeral.Parameters.Moeda_ins, "", Talledex.UAU.DAL.WhereParameter.Operand.And_, False, Nothing, "InsumosGeral")
+                        Dim param As Talledex.UAU.DAL.JoinCondition = New Talledex.UAU.DAL.JoinCondition("Moeda_ins", _InsumosGeral.Parameters.Moeda_ins, "", Talledex.UAU.DAL.WhereParameter.Operand.Equal, False, Nothing, "InsumosGeral")
                         Me._clause.AddJoinCondition(param)
 
                         Return param
@@ -392,7 +392,7 @@ Partial Public MustInherit Class _InsumosGeral
                     If Me._clause.JoinConditions.ContainsKey("PrecoImProd_ins") Then
                         Return Me._clause.JoinConditions("PrecoImProd_ins")
                     Else
-                        Dim param As Talledex.UAU.DAL.JoinCondition = New Talledex.UAU.DAL.JoinCondition("PrecoImProd_ins", _InsumosGeral.Parameters.PrecoImProd_ins, "", Talledex.UAU.DAL.WhereParameter.Operand.And_, False, Nothing, "InsumosGeral")
+                        Dim param As Talledex.UAU.DAL.JoinCondition = New Talledex.UAU.DAL.JoinCondition("PrecoImProd_ins", _InsumosGeral.Parameters.PrecoImProd_ins, "", Talledex.UAU.DAL.WhereParameter.Operand.Equal, False, Nothing, "InsumosGeral")
                         Me._clause.AddJoinCondition(param)
 
                         Return param
@@ -409,7 +409,7 @@ Partial Public MustInherit Class _InsumosGeral
                     If Me._clause.JoinConditions.ContainsKey("PorServ_Ins") Then
                         Return Me._clause.JoinConditions("PorServ_Ins")
                     Else
-                        Dim param As Talledex.UAU.DAL.JoinCondition = New Talledex.UAU.DAL.JoinCondition("PorServ_Ins", _InsumosGeral.Parameters.PorServ_Ins, "", Talledex.UAU.DAL.WhereParameter.Operand.And_, False, Nothing, "InsumosGeral")
+                        Dim param As Talledex.UAU.DAL.JoinCondition = New Talledex.UAU.DAL.JoinCondition("PorServ_Ins", _InsumosGeral.Parameters.PorServ_Ins, "", Talledex.UAU.DAL.WhereParameter.Operand.Equal, False, Nothing, "InsumosGeral")
                         Me._clause.AddJoinCondition(param)
 
                         Return param
@@ -426,7 +426,7 @@ Partial Public MustInherit Class _InsumosGeral
                     If Me._clause.JoinConditions.ContainsKey("CapAplic_Ins") Then
                         Return Me._clause.JoinConditions("CapAplic_Ins")
                     Else
-                        Dim param As Talledex.UAU.DAL.JoinCondition = New Talledex.UAU.DAL.JoinCondition("CapAplic_Ins", _InsumosGeral.Parameters.CapAplic_Ins, "", Talledex.UAU.DAL.WhereParameter.Operand.And_, False, Nothing, "InsumosGeral")
+                        Dim param As Talledex.UAU.DAL.JoinCondition = New Talledex.UAU.DAL.JoinCondition("CapAplic_Ins", _InsumosGeral.Parameters.CapAplic_Ins, "", Talledex.UAU.DAL.WhereParameter.Operand.Equal, False, Nothing, "InsumosGeral")
                         Me._clause.AddJoinCondition(param)
 
                         Return param
@@ -443,7 +443,7 @@ Partial Public MustInherit Class _InsumosGeral
                     If Me._clause.JoinConditions.ContainsKey("QtdeEstMin_Ins") Then
                         Return Me._clause.JoinConditions("QtdeEstMin_Ins")
                     Else
-                        Dim param As Talledex.UAU.DAL.JoinCondition = New Talledex.UAU.DAL.JoinCondition("QtdeEstMin_Ins", _InsumosGeral.Parameters.QtdeEstMin_Ins, "", Talledex.UAU.DAL.WhereParameter.Operand.And_, False, Nothing, "InsumosGeral")
+                        Dim param As Talledex.UAU.DAL.JoinCondition = New Talledex.UAU.DAL.JoinCondition("QtdeEstMin_Ins", _InsumosGeral.Parameters.QtdeEstMin_Ins, "", Talledex.UAU.DAL.WhereParameter.Operand.Equal, False, Nothing, "InsumosGeral")
                         Me._clause.AddJoinCondition(param)
 
                         Return param
@@ -460,7 +460,7 @@ Partial Public MustInherit Class _InsumosGeral
                     If Me._clause.JoinConditions.ContainsKey("QtdeEstMax_Ins") Then
                         Return Me._clause.JoinConditions("QtdeEstMax_Ins")
                     Else
-                        Dim param As Talledex.UAU.DAL.JoinCondition = New Talledex.UAU.DAL.JoinCondition("QtdeEstMax_Ins", _InsumosGeral.Parameters.QtdeEstMax_Ins, "", Talledex.UAU.DAL.WhereParameter.Operand.And_, False, Nothing, "InsumosGeral")
+                        Dim param As Talledex.UAU.DAL.JoinCondition = New Talledex.UAU.DAL.JoinCondition("QtdeEstMax_Ins", _InsumosGeral.Parameters.QtdeEstMax_Ins, "", Talledex.UAU.DAL.WhereParameter.Operand.Equal, False, Nothing, "InsumosGeral")
                         Me._clause.AddJoinCondition(param)
 
                         Return param
@@ -477,7 +477,7 @@ Partial Public MustInherit Class _InsumosGeral
                     If Me._clause.JoinConditions.ContainsKey("CodLocArm_Ins") Then
                         Return Me._clause.JoinConditions("CodLocArm_Ins")
                     Else
-                        Dim param As Talledex.UAU.DAL.JoinCondition = New Talledex.UAU.DAL.JoinCondition("CodLocArm_Ins", _InsumosGeral.Parameters.CodLocArm_Ins, "", Talledex.UAU.DAL.WhereParameter.Operand.And_, False, Nothing, "InsumosGeral")
+                        Dim param As Talledex.UAU.DAL.JoinCondition = New Talledex.UAU.DAL.JoinCondition("CodLocArm_Ins", _InsumosGeral.Parameters.CodLocArm_Ins, "", Talledex.UAU.DAL.WhereParameter.Operand.Equal, False, Nothing, "InsumosGeral")
                         Me._clause.AddJoinCondition(param)
 
                         Return param
@@ -493,7 +493,7 @@ Partial Public MustInherit Class _InsumosGeral
                     If Me._clause.JoinConditions.ContainsKey("NCM_Ins") Then
                         Return Me._clause.JoinConditions("NCM_Ins")
                     Else
-                        Dim param As Talledex.UAU.DAL.JoinCondition = New Talledex.UAU.DAL.JoinCondition("NCM_Ins", _InsumosGeral.Parameters.NCM_Ins, "", Talledex.UAU.DAL.WhereParameter.Operand.And_, False, Nothing, "InsumosGeral")
+                        Dim param As Talledex.UAU.DAL.JoinCondition = New Talledex.UAU.DAL.JoinCondition("NCM_Ins", _InsumosGeral.Parameters.NCM_Ins, "", Talledex.UAU.DAL.WhereParameter.Operand.Equal, False, Nothing, "InsumosGeral")
                         Me._clause.AddJoinCondition(param)
 
                         Return param
@@ -510,7 +510,7 @@ Partial Public MustInherit Class _InsumosGeral
                     If Me._clause.JoinConditions.ContainsKey("IndUtilizacaoBem_ins") Then
                         Return Me._clause.JoinConditions("IndUtilizacaoBem_ins")
                     Else
-                        Dim param As Talledex.UAU.DAL.JoinCondition = New Talledex.UAU.DAL.JoinCondition("IndUtilizacaoBem_ins", _InsumosGeral.Parameters.IndUtilizacaoBem_ins, "", Talledex.UAU.DAL.WhereParameter.Operand.And_, False, Nothing, "InsumosGeral")
+                        Dim param As Talledex.UAU.DAL.JoinCondition = New Talledex.UAU.DAL.JoinCondition("IndUtilizacaoBem_ins", _InsumosGeral.Parameters.IndUtilizacaoBem_ins, "", Talledex.UAU.DAL.WhereParameter.Operand.Equal, False, Nothing, "InsumosGeral")
                         Me._clause.AddJoinCondition(param)
 
                         Return param
@@ -527,7 +527,7 @@ Partial Public MustInherit Class _InsumosGeral
                     If Me._clause.JoinConditions.ContainsKey("CapEstorno_ins") Then
                         Return Me._clause.JoinConditions("CapEstorno_ins")
                     Else
-                        Dim param As Talledex.UAU.DAL.JoinCondition = New Talledex.UAU.DAL.JoinCondition("CapEstorno_ins", _InsumosGeral.Parameters.CapEstorno_ins, "", Talledex.UAU.DAL.WhereParameter.Operand.And_, False, Nothing, "InsumosGeral")
+                        Dim param As Talledex.UAU.DAL.JoinCondition = New Talledex.UAU.DAL.JoinCondition("CapEstorno_ins", _InsumosGeral.Parameters.CapEstorno_ins, "", Talledex.UAU.DAL.WhereParameter.Operand.Equal, False, Nothing, "InsumosGeral")
                         Me._clause.AddJoinCondition(param)
 
                         Return param
@@ -544,7 +544,7 @@ Partial Public MustInherit Class _InsumosGeral
                     If Me._clause.JoinConditions.ContainsKey("ControlaPrecoMeta_Ins") Then
                         Return Me._clause.JoinConditions("ControlaPrecoMeta_Ins")
                     Else
-                        Dim param As Talledex.UAU.DAL.JoinCondition = New Talledex.UAU.DAL.JoinCondition("ControlaPrecoMeta_Ins", _InsumosGeral.Parameters.ControlaPrecoMeta_Ins, "", Talledex.UAU.DAL.WhereParameter.Operand.And_, False, Nothing, "InsumosGeral")
+                        Dim param As Talledex.UAU.DAL.JoinCondition = New Talledex.UAU.DAL.JoinCondition("ControlaPrecoMeta_Ins", _InsumosGeral.Parameters.ControlaPrecoMeta_Ins, "", Talledex.UAU.DAL.WhereParameter.Operand.Equal, False, Nothing, "InsumosGeral")
                         Me._clause.AddJoinCondition(param)
 
                         Return param
@@ -561,7 +561,7 @@ Partial Public MustInherit Class _InsumosGeral
                     If Me._clause.JoinConditions.ContainsKey("CapacTrabEquip_ins") Then
                         Return Me._clause.JoinConditions("CapacTrabEquip_ins")
                     Else
-                        Dim param As Talledex.UAU.DAL.JoinCondition = New Talledex.UAU.DAL.JoinCondition("CapacTrabEquip_ins", _InsumosGeral.Parameters.CapacTrabEquip_ins, "", Talledex.UAU.DAL.WhereParameter.Operand.And_, False, Nothing, "InsumosGeral")
+                        Dim param As Talledex.UAU.DAL.JoinCondition = New Talledex.UAU.DAL.JoinCondition("CapacTrabEquip_ins", _InsumosGeral.Parameters.CapacTrabEquip_ins, "", Talledex.UAU.DAL.WhereParameter.Operand.Equal, False, Nothing, "InsumosGeral")
                         Me._clause.AddJoinCondition(param)
 
                         Return param
@@ -578,7 +578,7 @@ Partial Public MustInherit Class _InsumosGeral
                     If Me._clause.JoinConditions.ContainsKey("CodMarcPat_Ins") Then
                         Return Me._clause.JoinConditions("CodMarcPat_Ins")
                     Else
-                        Dim param As Talledex.UAU.DAL.JoinCondition = New Talledex.UAU.DAL.JoinCondition("CodMarcPat_Ins", _InsumosGeral.Parameters.CodMarcPat_Ins, "", Talledex.UAU.DAL.WhereParameter.Operand.And_, False, Nothing, "InsumosGeral")
+                        Dim param As Talledex.UAU.DAL.JoinCondition = New Talledex.UAU.DAL.JoinCondition("CodMarcPat_Ins", _InsumosGeral.Parameters.CodMarcPat_Ins, "", Talledex.UAU.DAL.WhereParameter.Operand.Equal, False, Nothing, "InsumosGeral")
                         Me._clause.AddJoinCondition(param)
 
                         Return param
@@ -595,7 +595,7 @@ Partial Public MustInherit Class _InsumosGeral
                     If Me._clause.JoinConditions.ContainsKey("ItemManutPat_Ins") Then
                         Return Me._clause.JoinConditions("ItemManutPat_Ins")
                     Else
-                        Dim param As Talledex.UAU.DAL.JoinCondition = New Talledex.UAU.DAL.JoinCondition("ItemManutPat_Ins", _InsumosGeral.Parameters.ItemManutPat_Ins, "", Talledex.UAU.DAL.WhereParameter.Operand.And_, False, Nothing, "InsumosGeral")
+                        Dim param As Talledex.UAU.DAL.JoinCondition = New Talledex.UAU.DAL.JoinCondition("ItemManutPat_Ins", _InsumosGeral.Parameters.ItemManutPat_Ins, "", Talledex.UAU.DAL.WhereParameter.Operand.Equal, False, Nothing, "InsumosGeral")
                         Me._clause.AddJoinCondition(param)
 
                         Return param
@@ -612,7 +612,7 @@ Partial Public MustInherit Class _InsumosGeral
                     If Me._clause.JoinConditions.ContainsKey("CodSubGrPat_Ins") Then
                         Return Me._clause.JoinConditions("CodSubGrPat_Ins")
                     Else
-                        Dim param As Talledex.UAU.DAL.JoinCondition = New Talledex.UAU.DAL.JoinCondition("CodSubGrPat_Ins", _InsumosGeral.Parameters.CodSubGrPat_Ins, "", Talledex.UAU.DAL.WhereParameter.Operand.And_, False, Nothing, "InsumosGeral")
+                        Dim param As Talledex.UAU.DAL.JoinCondition = New Talledex.UAU.DAL.JoinCondition("CodSubGrPat_Ins", _InsumosGeral.Parameters.CodSubGrPat_Ins, "", Talledex.UAU.DAL.WhereParameter.Operand.Equal, False, Nothing, "InsumosGeral")
                         Me._clause.AddJoinCondition(param)
 
                         Return param
@@ -628,7 +628,7 @@ Partial Public MustInherit Class _InsumosGeral
                     If Me._clause.JoinConditions.ContainsKey("NumApi_ins") Then
                         Return Me._clause.JoinConditions("NumApi_ins")
                     Else
-                        Dim param As Talledex.UAU.DAL.JoinCondition = New Talledex.UAU.DAL.JoinCondition("NumApi_ins", _InsumosGeral.Parameters.NumApi_ins, "", Talledex.UAU.DAL.WhereParameter.Operand.And_, False, Nothing, "InsumosGeral")
+                        Dim param As Talledex.UAU.DAL.JoinCondition = New Talledex.UAU.DAL.JoinCondition("NumApi_ins", _InsumosGeral.Parameters.NumApi_ins, "", Talledex.UAU.DAL.WhereParameter.Operand.Equal, False, Nothing, "InsumosGeral")
                         Me._clause.AddJoinCondition(param)
 
                         Return param
@@ -644,7 +644,7 @@ Partial Public MustInherit Class _InsumosGeral
                     If Me._clause.JoinConditions.ContainsKey("CEST_ins") Then
                         Return Me._clause.JoinConditions("CEST_ins")
                     Else
-                        Dim param As Talledex.UAU.DAL.JoinCondition = New Talledex.UAU.DAL.JoinCondition("CEST_ins", _InsumosGeral.Parameters.CEST_ins, "", Talledex.UAU.DAL.WhereParameter.Operand.And_, False, Nothing, "InsumosGeral")
+                        Dim param As Talledex.UAU.DAL.JoinCondition = New Talledex.UAU.DAL.JoinCondition("CEST_ins", _InsumosGeral.Parameters.CEST_ins, "", Talledex.UAU.DAL.WhereParameter.Operand.Equal, False, Nothing, "InsumosGeral")
                         Me._clause.AddJoinCondition(param)
 
                         Return param
@@ -661,7 +661,7 @@ Partial Public MustInherit Class _InsumosGeral
                     If Me._clause.JoinConditions.ContainsKey("CapTransacaoFin_ins") Then
                         Return Me._clause.JoinConditions("CapTransacaoFin_ins")
                     Else
-                        Dim param As Talledex.UAU.DAL.JoinCondition = New Talledex.UAU.DAL.JoinCondition("CapTransacaoFin_ins", _InsumosGeral.Parameters.CapTransacaoFin_ins, "", Talledex.UAU.DAL.WhereParameter.Operand.And_, False, Nothing, "InsumosGeral")
+                        Dim param As Talledex.UAU.DAL.JoinCondition = New Talledex.UAU.DAL.JoinCondition("CapTransacaoFin_ins", _InsumosGeral.Parameters.CapTransacaoFin_ins, "", Talledex.UAU.DAL.WhereParameter.Operand.Equal, False, Nothing, "InsumosGeral")
                         Me._clause.AddJoinCondition(param)
 
                         Return param
@@ -678,7 +678,7 @@ Partial Public MustInherit Class _InsumosGeral
                     If Me._clause.JoinConditions.ContainsKey("CategMovFin_ins") Then
                         Return Me._clause.JoinConditions("CategMovFin_ins")
                     Else
-                        Dim param As Talledex.UAU.DAL.JoinCondition = New Talledex.UAU.DAL.JoinCondition("CategMovFin_ins", _InsumosGeral.Parameters.CategMovFin_ins, "", Talledex.UAU.DAL.WhereParameter.Operand.And_, False, Nothing, "InsumosGeral")
+                        Dim param As Talledex.UAU.DAL.JoinCondition = New Talledex.UAU.DAL.JoinCondition("CategMovFin_ins", _InsumosGeral.Parameters.CategMovFin_ins, "", Talledex.UAU.DAL.WhereParameter.Operand.Equal, False, Nothing, "InsumosGeral")
                         Me._clause.AddJoinCondition(param)
 
                         Return param
@@ -695,7 +695,7 @@ Partial Public MustInherit Class _InsumosGeral
                     If Me._clause.JoinConditions.ContainsKey("PorcTolEntrega_ins") Then
                         Return Me._clause.JoinConditions("PorcTolEntrega_ins")
                     Else
-                        Dim param As Talledex.UAU.DAL.JoinCondition = New Talledex.UAU.DAL.JoinCondition("PorcTolEntrega_ins", _InsumosGeral.Parameters.PorcTolEntrega_ins, "", Talledex.UAU.DAL.WhereParameter.Operand.And_, False, Nothing, "InsumosGeral")
+                        Dim param As Talledex.UAU.DAL.JoinCondition = New Talledex.UAU.DAL.JoinCondition("PorcTolEntrega_ins", _InsumosGeral.Parameters.PorcTolEntrega_ins, "", Talledex.UAU.DAL.WhereParameter.Operand.Equal, False, Nothing, "InsumosGeral")
                         Me._clause.AddJoinCondition(param)
 
                         Return param
@@ -712,7 +712,7 @@ Partial Public MustInherit Class _InsumosGeral
                     If Me._clause.JoinConditions.ContainsKey("PorcTotPrecoUnit_ins") Then
                         Return Me._clause.JoinConditions("PorcTotPrecoUnit_ins")
                     Else
-                        Dim param As Talledex.UAU.DAL.JoinCondition = New Talledex.UAU.DAL.JoinCondition("PorcTotPrecoUnit_ins", _InsumosGeral.Parameters.PorcTotPrecoUnit_ins, "", Talledex.UAU.DAL.WhereParameter.Operand.And_, False, Nothing, "InsumosGeral")
+                        Dim param As Talledex.UAU.DAL.JoinCondition = New Talledex.UAU.DAL.JoinCondition("PorcTotPrecoUnit_ins", _InsumosGeral.Parameters.PorcTotPrecoUnit_ins, "", Talledex.UAU.DAL.WhereParameter.Operand.Equal, False, Nothing, "InsumosGeral")
                         Me._clause.AddJoinCondition(param)
 
                         Return param
@@ -729,7 +729,7 @@ Partial Public MustInherit Class _InsumosGeral
                     If Me._clause.JoinConditions.ContainsKey("PorcTotPrecoUnitReducao_ins") Then
                         Return Me._clause.JoinConditions("PorcTotPrecoUnitReducao_ins")
                     Else
-                        Dim param As Talledex.UAU.DAL.JoinCondition = New Talledex.UAU.DAL.JoinCondition("PorcTotPrecoUnitReducao_ins", _InsumosGeral.Parameters.PorcTotPrecoUnitReducao_ins, "", Talledex.UAU.DAL.WhereParameter.Operand.And_, False, Nothing, "InsumosGeral")
+                        Dim param As Talledex.UAU.DAL.JoinCondition = New Talledex.UAU.DAL.JoinCondition("PorcTotPrecoUnitReducao_ins", _InsumosGeral.Parameters.PorcTotPrecoUnitReducao_ins, "", Talledex.UAU.DAL.WhereParameter.Operand.Equal, False, Nothing, "InsumosGeral")
                         Me._clause.AddJoinCondition(param)
 
                         Return param

@@ -787,7 +787,7 @@ Public MustInherit Class _IntegracaoProcessoPagtoHCM
 		''' loaded row has the same primary key, that row is overwritten in place; otherwise a new
 		''' row is appended. Num_iph itself is never copied onto the row here.
 		''' </summary>
-		Public Sub AddNew(objIntegracaoProcessoPagtoHCMInfo As IntegracaoProcessoPagtoHCMInfo)
+		Public Overloads Sub AddNew(objIntegracaoProcessoPagtoHCMInfo As IntegracaoProcessoPagtoHCMInfo)
 			Try
 				ValidaDados(objIntegracaoProcessoPagtoHCMInfo)
 

@@ -1265,7 +1265,7 @@ Public MustInherit Class _ItensContSi
     End Sub
 
 
-    Public Sub AddNew(ByVal objItensContSiInfo As ItensContSiInfo)
+    Public Overloads Sub AddNew(ByVal objItensContSiInfo As ItensContSiInfo)
 
         Try
             ValidaDados(objItensContSiInfo)

@@ -1402,7 +1402,7 @@ Public MustInherit Class _ItensControleFisicoOrcamento
 
 	Private _aggregateClause As AggregateClause = Nothing
 
-	Public Sub AddNew(objItensControleFisicoOrcamentoInfo As ItensControleFisicoOrcamentoInfo)
+	Public Overloads Sub AddNew(objItensControleFisicoOrcamentoInfo As ItensControleFisicoOrcamentoInfo)
 		Try
 			Me.ValidaDados(objItensControleFisicoOrcamentoInfo)
 			' An empty set of rows goes straight to a new row. Otherwise the key from the info is

@@ -576,7 +576,7 @@ Public MustInherit Class _ItensCotaNet_temp
 
 
     ''/// Insert the item by parameter Inforucture reference
-    Public Sub AddNew(objItensCotaNet_tempInfo As ItensCotaNet_tempInfo)
+    Public Overloads Sub AddNew(objItensCotaNet_tempInfo As ItensCotaNet_tempInfo)
 
         Try
 

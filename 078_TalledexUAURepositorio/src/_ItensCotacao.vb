@@ -890,7 +890,7 @@ Public MustInherit Class _ItensCotacao
 	''' Copies an info object into this entity as one row. When a row with the same key is
 	''' already loaded, that row is reused.
 	''' </summary>
-	Public Sub AddNew(objItensCotacaoInfo As ItensCotacaoInfo)
+	Public Overloads Sub AddNew(objItensCotacaoInfo As ItensCotacaoInfo)
 		Try
 
 			' Validation runs before any row is added or located. An info object whose

@@ -2112,7 +2112,7 @@ Public MustInherit Class _ItensCurvaABC
     ''' Fills the current row from the info object. When rows are loaded and one already has the
     ''' same primary key, that row is overwritten in memory instead of a new one being added.
     ''' </summary>
-    Public Sub AddNew(objItensCurvaABCInfo As ItensCurvaABCInfo)
+    Public Overloads Sub AddNew(objItensCurvaABCInfo As ItensCurvaABCInfo)
         Try
             ValidaDados(objItensCurvaABCInfo)
 

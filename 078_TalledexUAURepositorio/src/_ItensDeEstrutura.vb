@@ -903,7 +903,7 @@ Public MustInherit Class _ItensDeEstrutura
 		End Try
 	End Sub
 	
-	Public Sub AddNew(ByVal objItensDeEstruturaInfo as ItensDeEstruturaInfo) 
+	Public Overloads Sub AddNew(ByVal objItensDeEstruturaInfo as ItensDeEstruturaInfo) 
 		Try
 			ValidaDados(objItensDeEstruturaInfo)
 			' If rows are already loaded and one has the same key, that row is overwritten instead

@@ -1829,7 +1829,7 @@ Public MustInherit Class _ItensListaPrecoReferFornFinal
 		''' <param name="Operand">Cria a condição de With entre as junções sendo:  junçãoAnterior(ColumnParameter) Operand junçãoAtual(Talledex.UAU.DAL.JoinCondition.ColumnParameter)</param>
 		''' <returns></returns>
 		''' <remarks></remarks>
-		Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As Parameter, Optional Operand As WhereParameter.Operand = WhereParameter.Operand.Equal_) As JoinCondition
+		Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As Parameter, Optional Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition
 
 			' Key examples: without FromJoinClause, "@NumIlprf_ilprff" gives "NumIlprf_ilprff".
 			' With a previous join aliased "A", it gives "[A].[NumIlprf_ilprff]". If a condition

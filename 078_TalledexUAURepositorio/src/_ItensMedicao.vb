@@ -1413,7 +1413,7 @@ Public MustInherit Class _ItensMedicao
 	''' loaded, a row with the same key is looked for first. If one is found, the assignments below
 	''' overwrite the row the lookup stopped on instead of adding a duplicate key to the recordset.
 	''' </summary>
-	Public Sub AddNew(ByVal objItensMedicaoInfo As ItensMedicaoInfo)
+	Public Overloads Sub AddNew(ByVal objItensMedicaoInfo As ItensMedicaoInfo)
 		try
 			Me.ValidaDados(objItensMedicaoInfo)
 

@@ -2193,7 +2193,7 @@ Public MustInherit Class _ItensNotaFiscalEnt
 	''' Copies an Info object into the loaded rows. A new row is added only when none is loaded,
 	''' or when the key lookup finds no match.
 	''' </summary>
-	Public Sub AddNew(ByVal objItensNotaFiscalEntInfo As ItensNotaFiscalEntInfo)
+	Public Overloads Sub AddNew(ByVal objItensNotaFiscalEntInfo As ItensNotaFiscalEntInfo)
 		Try
 			' Validation runs before any row is added, so a missing Tipo_infe leaves the
 			' loaded rows unchanged.

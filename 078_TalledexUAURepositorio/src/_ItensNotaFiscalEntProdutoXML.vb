@@ -2296,7 +2296,7 @@ Public MustInherit Class _ItensNotaFiscalEntProdutoXML
         End Sub
 
         Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, _
-        Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.EqualsTo) As JoinCondition
+        Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition
 
             Dim FromColumn As JoinCondition
             Dim FromColumnName As String
@@ -2514,7 +2514,7 @@ Public MustInherit Class _ItensNotaFiscalEntProdutoXML
     ''' Prepara a Entidade para a inserção ou uma alteração (de acordo com as Constraints do Banco de Dados)
     ''' </summary>
     ''' <param name="objItensNotaFiscalEntProdutoXMLInfo">Objeto que será usado para a inclusão ou alteração do dado na tabela. O conteúdo deve ser previamente carregado.</param>
-    Public Sub AddNew(ByVal objItensNotaFiscalEntProdutoXMLInfo As ItensNotaFiscalEntProdutoXMLInfo)
+    Public Overloads Sub AddNew(ByVal objItensNotaFiscalEntProdutoXMLInfo As ItensNotaFiscalEntProdutoXMLInfo)
 
         Try
 

@@ -1472,7 +1472,7 @@ Public MustInherit Class _ItensOrdemCompraHist
 			_joinparameter.JoinConditions.Clear()
 		End Sub
 		
-		Public Overloads Function AddJoinCondition(FromJoinClause as JoinClause, ColumnParameter As UAUADODB.Parameter, Optional Operand as WhereParameter.Operand = WhereParameter.Operand.EQ ) As JoinCondition
+		Public Overloads Function AddJoinCondition(FromJoinClause as JoinClause, ColumnParameter As UAUADODB.Parameter, Optional Operand as WhereParameter.Operand = WhereParameter.Operand.Equal ) As JoinCondition
 			
 			Dim columnName As String
 			

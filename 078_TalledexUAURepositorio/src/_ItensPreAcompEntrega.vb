@@ -1038,7 +1038,7 @@ Public MustInherit Class _ItensPreAcompEntrega
     ''' Validates first, then either reuses the row with the same key or adds one. It copies
     ''' every column except the identity.
     ''' </summary>
-    Public Sub AddNew(ByVal objItensPreAcompEntregaInfo As ItensPreAcompEntregaInfo)
+    Public Overloads Sub AddNew(ByVal objItensPreAcompEntregaInfo As ItensPreAcompEntregaInfo)
 
         Try
 

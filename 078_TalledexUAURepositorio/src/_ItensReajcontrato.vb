@@ -1075,7 +1075,7 @@ Public MustInherit Class _ItensReajcontrato
         ''' <summary>
         ''' Validation runs before any row is added, so invalid info never creates a row.
         ''' </summary>
-        Public Sub AddNew(ByVal objItensReajcontratoInfo As ItensReajcontratoInfo)
+        Public Overloads Sub AddNew(ByVal objItensReajcontratoInfo As ItensReajcontratoInfo)
             Try
                 ValidaDados(objItensReajcontratoInfo)
                 ' With no rows loaded, a new row is always added. Otherwise the key is looked up

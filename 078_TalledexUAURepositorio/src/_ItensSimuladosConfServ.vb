@@ -1818,7 +1818,7 @@ End Sub
 
 #Region "AddNew e Save "
  	
-	Public Sub AddNew(objItensSimuladosConfServInfo As ItensSimuladosConfServInfo)
+	Public Overloads Sub AddNew(objItensSimuladosConfServInfo As ItensSimuladosConfServInfo)
 
 
 		Try

@@ -2387,7 +2387,7 @@ Public MustInherit Class _ItensSolicitacaoAprovacaoPlanejamento
 		''' creates a new condition, adds it, and returns it. Asking twice for the same column
 		''' yields one condition.
 		''' </summary>
-		Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter as Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand._Equal) as JoinCondition
+		Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter as Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) as JoinCondition
 			Dim ColumnName as String
 			
 			' Without a source clause the column name stays unqualified. With one, it is

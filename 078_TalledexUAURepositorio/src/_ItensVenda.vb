@@ -864,7 +864,7 @@ Public MustInherit Class _ItensVenda
 	''' rows loaded, a row is always added. Validation runs first, so a missing Obra_Itv throws
 	''' before any row is touched.
 	''' </summary>
-	Public Sub AddNew(ByVal objItensVendaInfo As ItensVendaInfo)
+	Public Overloads Sub AddNew(ByVal objItensVendaInfo As ItensVendaInfo)
 		Try
 			Me.ValidaDados(objItensVendaInfo)
 			

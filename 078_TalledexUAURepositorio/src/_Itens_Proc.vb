@@ -1966,7 +1966,7 @@ Public MustInherit Class _Itens_Proc
         End Try
     End Sub
 
-    Public Sub AddNew(objItens_ProcInfo As Itens_ProcInfo)
+    Public Overloads Sub AddNew(objItens_ProcInfo As Itens_ProcInfo)
         Try
             ValidaDados(objItens_ProcInfo)
 

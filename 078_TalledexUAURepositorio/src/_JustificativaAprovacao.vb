@@ -1052,7 +1052,7 @@ Partial Public MustInherit Class _JustificativaAprovacao
         ''' <summary>
         ''' The Operand argument is taken but not passed on: the new condition is built with EQ.
         ''' </summary>
-        Public Function AddJoinCondition(ByVal FromJoinClause as JoinClause, ByVal ColumnParameter as UAUADODB.parameter, Optional ByVal Operand As WhereParameter.Operand = Talledex.UAU.DAL.WhereParameter.Operand.EQ) As JoinCondition
+        Public Function AddJoinCondition(ByVal FromJoinClause as JoinClause, ByVal ColumnParameter as UAUADODB.parameter, Optional ByVal Operand As WhereParameter.Operand = Talledex.UAU.DAL.WhereParameter.Operand.Equal) As JoinCondition
             Dim ColumnName As String
 
             Dim NewCondition As JoinCondition

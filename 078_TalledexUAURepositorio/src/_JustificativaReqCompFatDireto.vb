@@ -1728,7 +1728,7 @@ End Sub
 ''' the same key, that row is overwritten instead of a new row being added. With no rows loaded,
 ''' a new row is always added. Num_jrfd is never copied because it is the identity.
 ''' </summary>
-Public Sub AddNew(objJustificativaReqCompFatDiretoInfo As JustificativaReqCompFatDiretoInfo)
+Public Overloads Sub AddNew(objJustificativaReqCompFatDiretoInfo As JustificativaReqCompFatDiretoInfo)
     Try
         ValidaDados(objJustificativaReqCompFatDiretoInfo)
 

@@ -3225,7 +3225,7 @@ Public MustInherit Class _LancFiscal
     ''' Inclui uma nova linha na entidade LancFiscal
     ''' </summary>
     ''' <param name="objLancFiscalInfo">The value of the Info objLancFiscalInfo</param>
-    Public Sub AddNew(ByVal objLancFiscalInfo As LancFiscalInfo)
+    Public Overloads Sub AddNew(ByVal objLancFiscalInfo As LancFiscalInfo)
         ' Validation runs first, so an invalid info leaves the entity untouched. The target
         ' row is then either an existing row with the same key or a new one, and every column
         ' is copied from the info.

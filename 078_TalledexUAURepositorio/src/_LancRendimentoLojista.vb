@@ -1938,7 +1938,7 @@ Public class ColumnNames
     ''' row FindByPrimaryKey leaves current. A new row is added only when nothing is loaded or the
     ''' key is not found.
     ''' </summary>
-    Public Sub AddNew(objLancRendimentoLojistaInfo As LancRendimentoLojistaInfo)
+    Public Overloads Sub AddNew(objLancRendimentoLojistaInfo As LancRendimentoLojistaInfo)
 
         Try
 

@@ -544,7 +544,7 @@ Public MustInherit Class _LegislacaoTerreno
     ''' This validates first, then reuses a loaded row with the same key or starts a new one, then
     ''' copies every column from the info object.
     ''' </summary>
-    Public Sub AddNew(objLegislacaoTerrenoInfo As LegislacaoTerrenoInfo)
+    Public Overloads Sub AddNew(objLegislacaoTerrenoInfo As LegislacaoTerrenoInfo)
         Try
             'Valida Regras de Negócio
             Me.ValidaDados(objLegislacaoTerrenoInfo)

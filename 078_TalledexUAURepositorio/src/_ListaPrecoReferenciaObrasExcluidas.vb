@@ -1033,7 +1033,7 @@ MustInherit Public Class _ListaPrecoReferenciaObrasExcluidas
         End Try
     End Sub
 
-    Public Sub AddNew(ByVal objListaPrecoReferenciaObrasExcluidasInfo As ListaPrecoReferenciaObrasExcluidasInfo)
+    Public Overloads Sub AddNew(ByVal objListaPrecoReferenciaObrasExcluidasInfo As ListaPrecoReferenciaObrasExcluidasInfo)
         Try
             ValidaDados (objListaPrecoReferenciaObrasExcluidasInfo)
             ' With rows loaded, a row whose key matches the info is reused and overwritten

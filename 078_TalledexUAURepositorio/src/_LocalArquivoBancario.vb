@@ -1583,7 +1583,7 @@ Public MustInherit Class _LocalArquivoBancario
 	''' moving a row. If rows are loaded and one already has this key, that row is overwritten
 	''' in place rather than a duplicate being added.
 	''' </summary>
-	Public Sub AddNew(ByVal objLocalArquivoBancarioInfo As LocalArquivoBancarioInfo)
+	Public Overloads Sub AddNew(ByVal objLocalArquivoBancarioInfo As LocalArquivoBancarioInfo)
 
 		Try
 

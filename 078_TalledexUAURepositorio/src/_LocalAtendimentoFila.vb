@@ -1170,7 +1170,7 @@ Public MustInherit Class _LocalAtendimentoFila
 #Region "Métodos de CRUD"
 
 #Region "AddNew"
-  Public Sub AddNew(ByVal objLocalAtendimentoFilaInfo as LocalAtendimentoFilaInfo)
+  Public Overloads Sub AddNew(ByVal objLocalAtendimentoFilaInfo as LocalAtendimentoFilaInfo)
         Try
           
             ValidaDados(objLocalAtendimentoFilaInfo)

@@ -1320,7 +1320,7 @@ Public MustInherit Class _LocalAtendimentoFilaCorretor
 
     End Sub
         	
-    Public Sub AddNew(ByVal objLocalAtendimentoFilaCorretorInfo As LocalAtendimentoFilaCorretorInfo)
+    Public Overloads Sub AddNew(ByVal objLocalAtendimentoFilaCorretorInfo As LocalAtendimentoFilaCorretorInfo)
         Try
         ' Validation runs before any row is added or located, so invalid data leaves the recordset
         ' unchanged.

@@ -691,7 +691,7 @@ Public MustInherit Class _LogMotivoReconhecimentoJurosObra
         End Try
     End Sub
 
-    Public Sub AddNew(ByVal objLogMotivoReconhecimentoJurosObraInfo As LogMotivoReconhecimentoJurosObraInfo)
+    Public Overloads Sub AddNew(ByVal objLogMotivoReconhecimentoJurosObraInfo As LogMotivoReconhecimentoJurosObraInfo)
         Try
             ValidaDados(objLogMotivoReconhecimentoJurosObraInfo)
             ' A nonzero RowCount counts as True. When rows are loaded and one already has the

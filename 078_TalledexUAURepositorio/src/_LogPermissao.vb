@@ -1509,7 +1509,7 @@ Public MustInherit Class _LogPermissao
     ''' <summary>
     ''' Works on the in-memory rows only. Nothing is written to the database here.
     ''' </summary>
-    Public Sub AddNew(objLogPermissaoInfo As LogPermissaoInfo)
+    Public Overloads Sub AddNew(objLogPermissaoInfo As LogPermissaoInfo)
         Try
             ValidaDados(objLogPermissaoInfo)
 

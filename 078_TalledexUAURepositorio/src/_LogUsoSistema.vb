@@ -430,7 +430,7 @@ Public MustInherit Class _LogUsoSistema
 
     End Sub
 
-    Public Sub AddNew(ByVal objLogUsoSistemaInfo As LogUsoSistemaInfo)
+    Public Overloads Sub AddNew(ByVal objLogUsoSistemaInfo As LogUsoSistemaInfo)
 
         Try
 

@@ -836,7 +836,7 @@ Public MustInherit Class _Logradouro
 	''' found; a new row is added only when the lookup reaches EOF. On an empty set the lookup
 	''' is skipped and a row is always added.
 	''' </summary>
-	Public Sub AddNew(objLogradouroInfo As LogradouroInfo)
+	Public Overloads Sub AddNew(objLogradouroInfo As LogradouroInfo)
 	
 	Try
 

@@ -1450,7 +1450,7 @@ Public MustInherit Class _LotacaoTributaria
 		End Try
 	End Sub
 
-	Public Sub AddNew(objLotacaoTributariaInfo As LotacaoTributariaInfo)
+	Public Overloads Sub AddNew(objLotacaoTributariaInfo As LotacaoTributariaInfo)
 		Try
 			' Validation runs before any row is added or the cursor is moved, so a rejected info
 			' leaves the recordset as it was.

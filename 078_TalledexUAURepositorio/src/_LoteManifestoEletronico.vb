@@ -892,7 +892,7 @@ Public MustInherit Class _LoteManifestoEletronico
     ''' duplicate key therefore updates in place rather than adding a second row. With no match, or
     ''' nothing loaded, a new row is added. The key itself is not copied from the info object here.
     ''' </summary>
-    Public Sub AddNew(objLoteManifestoEletronicoInfo As LoteManifestoEletronicoInfo)
+    Public Overloads Sub AddNew(objLoteManifestoEletronicoInfo As LoteManifestoEletronicoInfo)
     	Try
     	    ValidaDados(objLoteManifestoEletronicoInfo)
 			If MyBase.RowCount <> 0 Then

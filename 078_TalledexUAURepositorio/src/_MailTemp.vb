@@ -829,7 +829,7 @@ End Class
     ''' instead of a second row being added. Only To_mtmp and From_mtmp are copied, so Num_ntmp
     ''' is left to the identity.
     ''' </summary>
-    Public Sub AddNew(ByVal objMailTempInfo As MailTempInfo)
+    Public Overloads Sub AddNew(ByVal objMailTempInfo As MailTempInfo)
         Try
             ValidaDados(objMailTempInfo)
             If (MyBase.RowCount <> 0) Then

@@ -426,7 +426,7 @@ Public MustInherit Class _ManifestoEletronicoCarregamento
         End Try
     End Sub
 
-    Public Sub AddNew(ByVal objManifestoEletronicoCarregamentoInfo As ManifestoEletronicoCarregamentoInfo) 
+    Public Overloads Sub AddNew(ByVal objManifestoEletronicoCarregamentoInfo As ManifestoEletronicoCarregamentoInfo) 
         
         Try
             ' Validation runs before any row is added or changed. A failure leaves the loaded rows

@@ -368,7 +368,7 @@ Public MustInherit Class _ManifestoEletronicoMunicipDescarregamento
 
 #Region "DAL methods"
 
-    Public Sub AddNew(ByVal objManifestoEletronicoMunicipDescarregamentoInfo As Talledex.UAU.Repositorio.ManifestoEletronicoMunicipDescarregamentoInfo)
+    Public Overloads Sub AddNew(ByVal objManifestoEletronicoMunicipDescarregamentoInfo As Talledex.UAU.Repositorio.ManifestoEletronicoMunicipDescarregamentoInfo)
 
         Try
             Me.ValidaDados(objManifestoEletronicoMunicipDescarregamentoInfo)

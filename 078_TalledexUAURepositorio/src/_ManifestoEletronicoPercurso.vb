@@ -995,7 +995,7 @@ Public MustInherit Class _ManifestoEletronicoPercurso
 		End Try
 	End Sub
 
-	Public Sub AddNew(objManifestoEletronicoPercursoInfo As ManifestoEletronicoPercursoInfo)
+	Public Overloads Sub AddNew(objManifestoEletronicoPercursoInfo As ManifestoEletronicoPercursoInfo)
 
 		Try
 

@@ -13,7 +13,7 @@ Partial Public MustInherit Class _ManifestoEletronico
     ''' copies every column into it. Nothing is sent to the database here. If ValidaDados
     ''' throws, no row is added or changed.
     ''' </summary>
-    Public Sub AddNew(ByVal objManifestoEletronicoInfo As ManifestoEletronicoInfo)
+    Public Overloads Sub AddNew(ByVal objManifestoEletronicoInfo As ManifestoEletronicoInfo)
 
         ' The Try only rethrows. Any assignments made before a failure stay on the current
         ' row, because nothing here undoes them.

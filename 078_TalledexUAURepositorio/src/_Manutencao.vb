@@ -1727,7 +1727,7 @@ Partial Public MustInherit Class _Manutencao
         ''' Finds or creates a condition that compares a column of this joined table with the
         ''' column named by ColumnParameter. Operand defaults to EqualTo.
         ''' </summary>
-        Public Function AddJoinCondition(FromJoinClause as JoinClause, ColumnParameter As Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.EqualTo ) As JoinCondition
+        Public Function AddJoinCondition(FromJoinClause as JoinClause, ColumnParameter As Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal ) As JoinCondition
 
             Dim where As JoinCondition 
                         

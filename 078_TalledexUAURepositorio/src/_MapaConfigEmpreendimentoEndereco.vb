@@ -446,7 +446,7 @@ End Sub
 ''' Num_mcee is never copied from the info object, so a newly added row gets its key from the
 ''' identity column.
 ''' </summary>
-Public Sub AddNew(ByVal objMapaConfigEmpreendimentoEnderecoInfo As MapaConfigEmpreendimentoEnderecoInfo)
+Public Overloads Sub AddNew(ByVal objMapaConfigEmpreendimentoEnderecoInfo As MapaConfigEmpreendimentoEnderecoInfo)
 	Try
 
 		ValidaDados(objMapaConfigEmpreendimentoEnderecoInfo)

@@ -39,7 +39,7 @@ Partial Public MustInherit Class _MapaOrcamentoAtualizado
                                     ' Apart from the column name and its Parameters entry, every
                                     ' property in this class passes the same arguments. A change
                                     ' made here should be made in all of them.
-                                    where = New JoinCondition("NumMpprj_moa", Parameters.NumMpprj_moa, "", WhereParameter.Operand.Add, False, Nothing, "MapaOrcamentoAtualizado")
+                                    where = New JoinCondition("NumMpprj_moa", Parameters.NumMpprj_moa, "", WhereParameter.Operand.Equal, False, Nothing, "MapaOrcamentoAtualizado")
                                     ' Registering the new condition is what lets the next read
                                     ' take the Else branch instead of creating a second condition.
                                     Me._clause.AddJoinCondition(where)
@@ -62,7 +62,7 @@ Partial Public MustInherit Class _MapaOrcamentoAtualizado
                             Get
                                 Dim where As JoinCondition = Nothing
                                 If Not Me._clause.JoinConditions.ContainsKey("DataSaldo_moa") Then
-                                    where = New JoinCondition("DataSaldo_moa", Parameters.DataSaldo_moa, "", WhereParameter.Operand.Add, False, Nothing, "MapaOrcamentoAtualizado")
+                                    where = New JoinCondition("DataSaldo_moa", Parameters.DataSaldo_moa, "", WhereParameter.Operand.Equal, False, Nothing, "MapaOrcamentoAtualizado")
                                     Me._clause.AddJoinCondition(where)
                                 Else
                                     where = Me._clause.JoinConditions("DataSaldo_moa")
@@ -80,7 +80,7 @@ Partial Public MustInherit Class _MapaOrcamentoAtualizado
                             Get
                                 Dim where As JoinCondition = Nothing
                                 If Not Me._clause.JoinConditions.ContainsKey("UsrCad_moa") Then
-                                    where = New JoinCondition("UsrCad_moa", Parameters.UsrCad_moa, "", WhereParameter.Operand.Add, False, Nothing, "MapaOrcamentoAtualizado")
+                                    where = New JoinCondition("UsrCad_moa", Parameters.UsrCad_moa, "", WhereParameter.Operand.Equal, False, Nothing, "MapaOrcamentoAtualizado")
                                     Me._clause.AddJoinCondition(where)
                                 Else
                                     where = Me._clause.JoinConditions("UsrCad_moa")
@@ -98,7 +98,7 @@ Partial Public MustInherit Class _MapaOrcamentoAtualizado
                             Get
                                 Dim where As JoinCondition = Nothing
                                 If Not Me._clause.JoinConditions.ContainsKey("DataCad_moa") Then
-                                    where = New JoinCondition("DataCad_moa", Parameters.DataCad_moa, "", WhereParameter.Operand.Add, False, Nothing, "MapaOrcamentoAtualizado")
+                                    where = New JoinCondition("DataCad_moa", Parameters.DataCad_moa, "", WhereParameter.Operand.Equal, False, Nothing, "MapaOrcamentoAtualizado")
                                     Me._clause.AddJoinCondition(where)
                                 Else
                                     where = Me._clause.JoinConditions("DataCad_moa")
@@ -116,7 +116,7 @@ Partial Public MustInherit Class _MapaOrcamentoAtualizado
                             Get
                                 Dim where As JoinCondition = Nothing
                                 If Not Me._clause.JoinConditions.ContainsKey("PorcCorrecao_moa") Then
-                                    where = New JoinCondition("PorcCorrecao_moa", Parameters.PorcCorrecao_moa, "", WhereParameter.Operand.Add, False, Nothing, "MapaOrcamentoAtualizado")
+                                    where = New JoinCondition("PorcCorrecao_moa", Parameters.PorcCorrecao_moa, "", WhereParameter.Operand.Equal, False, Nothing, "MapaOrcamentoAtualizado")
                                     Me._clause.AddJoinCondition(where)
                                 Else
                                     where = Me._clause.JoinConditions("PorcCorrecao_moa")
@@ -134,7 +134,7 @@ Partial Public MustInherit Class _MapaOrcamentoAtualizado
                             Get
                                 Dim where As JoinCondition = Nothing
                                 If Not Me._clause.JoinConditions.ContainsKey("ValCustoOrcado_moa") Then
-                                    where = New JoinCondition("ValCustoOrcado_moa", Parameters.ValCustoOrcado_moa, "", WhereParameter.Operand.Add, False, Nothing, "MapaOrcamentoAtualizado")
+                                    where = New JoinCondition("ValCustoOrcado_moa", Parameters.ValCustoOrcado_moa, "", WhereParameter.Operand.Equal, False, Nothing, "MapaOrcamentoAtualizado")
                                     Me._clause.AddJoinCondition(where)
                                 Else
                                     where = Me._clause.JoinConditions("ValCustoOrcado_moa")
@@ -152,7 +152,7 @@ Partial Public MustInherit Class _MapaOrcamentoAtualizado
                             Get
                                 Dim where As JoinCondition = Nothing
                                 If Not Me._clause.JoinConditions.ContainsKey("ValCustoIncorrido_moa") Then
-                                    where = New JoinCondition("ValCustoIncorrido_moa", Parameters.ValCustoIncorrido_moa, "", WhereParameter.Operand.Add, False, Nothing, "MapaOrcamentoAtualizado")
+                                    where = New JoinCondition("ValCustoIncorrido_moa", Parameters.ValCustoIncorrido_moa, "", WhereParameter.Operand.Equal, False, Nothing, "MapaOrcamentoAtualizado")
                                     Me._clause.AddJoinCondition(where)
                                 Else
                                     where = Me._clause.JoinConditions("ValCustoIncorrido_moa")
@@ -170,7 +170,7 @@ Partial Public MustInherit Class _MapaOrcamentoAtualizado
                             Get
                                 Dim where As JoinCondition = Nothing
                                 If Not Me._clause.JoinConditions.ContainsKey("ValCustoOrcadoAjuste_moa") Then
-                                    where = New JoinCondition("ValCustoOrcadoAjuste_moa", Parameters.ValCustoOrcadoAjuste_moa, "", WhereParameter.Operand.Add, False, Nothing, "MapaOrcamentoAtualizado")
+                                    where = New JoinCondition("ValCustoOrcadoAjuste_moa", Parameters.ValCustoOrcadoAjuste_moa, "", WhereParameter.Operand.Equal, False, Nothing, "MapaOrcamentoAtualizado")
                                     Me._clause.AddJoinCondition(where)
                                 Else
                                     where = Me._clause.JoinConditions("ValCustoOrcadoAjuste_moa")
@@ -188,7 +188,7 @@ Partial Public MustInherit Class _MapaOrcamentoAtualizado
                             Get
                                 Dim where As JoinCondition = Nothing
                                 If Not Me._clause.JoinConditions.ContainsKey("ValCustoOrcadoAtualizado_moa") Then
-                                    where = New JoinCondition("ValCustoOrcadoAtualizado_moa", Parameters.ValCustoOrcadoAtualizado_moa, "", WhereParameter.Operand.Add, False, Nothing, "MapaOrcamentoAtualizado")
+                                    where = New JoinCondition("ValCustoOrcadoAtualizado_moa", Parameters.ValCustoOrcadoAtualizado_moa, "", WhereParameter.Operand.Equal, False, Nothing, "MapaOrcamentoAtualizado")
                                     Me._clause.AddJoinCondition(where)
                                 Else
                                     where = Me._clause.JoinConditions("ValCustoOrcadoAtualizado_moa")
@@ -206,7 +206,7 @@ Partial Public MustInherit Class _MapaOrcamentoAtualizado
                             Get
                                 Dim where As JoinCondition = Nothing
                                 If Not Me._clause.JoinConditions.ContainsKey("PorcObraComplet_moa") Then
-                                    where = New JoinCondition("PorcObraComplet_moa", Parameters.PorcObraComplet_moa, "", WhereParameter.Operand.Add, False, Nothing, "MapaOrcamentoAtualizado")
+                                    where = New JoinCondition("PorcObraComplet_moa", Parameters.PorcObraComplet_moa, "", WhereParameter.Operand.Equal, False, Nothing, "MapaOrcamentoAtualizado")
                                     Me._clause.AddJoinCondition(where)
                                 Else
                                     where = Me._clause.JoinConditions("PorcObraComplet_moa")
@@ -224,7 +224,7 @@ Partial Public MustInherit Class _MapaOrcamentoAtualizado
                             Get
                                 Dim where As JoinCondition = Nothing
                                 If Not Me._clause.JoinConditions.ContainsKey("ValSaldoImovConst_moa") Then
-                                    where = New JoinCondition("ValSaldoImovConst_moa", Parameters.ValSaldoImovConst_moa, "", WhereParameter.Operand.Add, False, Nothing, "MapaOrcamentoAtualizado")
+                                    where = New JoinCondition("ValSaldoImovConst_moa", Parameters.ValSaldoImovConst_moa, "", WhereParameter.Operand.Equal, False, Nothing, "MapaOrcamentoAtualizado")
                                     Me._clause.AddJoinCondition(where)
                                 Else
                                     where = Me._clause.JoinConditions("ValSaldoImovConst_moa")
@@ -242,7 +242,7 @@ Partial Public MustInherit Class _MapaOrcamentoAtualizado
                             Get
                                 Dim where As JoinCondition = Nothing
                                 If Not Me._clause.JoinConditions.ContainsKey("ValConstComisMes_moa") Then
-                                    where = New JoinCondition("ValConstComisMes_moa", Parameters.ValConstComisMes_moa, "", WhereParameter.Operand.Add, False, Nothing, "MapaOrcamentoAtualizado")
+                                    where = New JoinCondition("ValConstComisMes_moa", Parameters.ValConstComisMes_moa, "", WhereParameter.Operand.Equal, False, Nothing, "MapaOrcamentoAtualizado")
                                     Me._clause.AddJoinCondition(where)
                                 Else
                                     where = Me._clause.JoinConditions("ValConstComisMes_moa")
@@ -260,7 +260,7 @@ Partial Public MustInherit Class _MapaOrcamentoAtualizado
                             Get
                                 Dim where As JoinCondition = Nothing
                                 If Not Me._clause.JoinConditions.ContainsKey("ValSaldoComis_moa") Then
-                                    where = New JoinCondition("ValSaldoComis_moa", Parameters.ValSaldoComis_moa, "", WhereParameter.Operand.Add, False, Nothing, "MapaOrcamentoAtualizado")
+                                    where = New JoinCondition("ValSaldoComis_moa", Parameters.ValSaldoComis_moa, "", WhereParameter.Operand.Equal, False, Nothing, "MapaOrcamentoAtualizado")
                                     Me._clause.AddJoinCondition(where)
                                 Else
                                     where = Me._clause.JoinConditions("ValSaldoComis_moa")
@@ -278,7 +278,7 @@ Partial Public MustInherit Class _MapaOrcamentoAtualizado
                             Get
                                 Dim where As JoinCondition = Nothing
                                 If Not Me._clause.JoinConditions.ContainsKey("PorcCustoImovelVend_moa") Then
-                                    where = New JoinCondition("PorcCustoImovelVend_moa", Parameters.PorcCustoImovelVend_moa, "", WhereParameter.Operand.Add, False, Nothing, "MapaOrcamentoAtualizado")
+                                    where = New JoinCondition("PorcCustoImovelVend_moa", Parameters.PorcCustoImovelVend_moa, "", WhereParameter.Operand.Equal, False, Nothing, "MapaOrcamentoAtualizado")
                                     Me._clause.AddJoinCondition(where)
                                 Else
                                     where = Me._clause.JoinConditions("PorcCustoImovelVend_moa")
@@ -296,7 +296,7 @@ Partial Public MustInherit Class _MapaOrcamentoAtualizado
                             Get
                                 Dim where As JoinCondition = Nothing
                                 If Not Me._clause.JoinConditions.ContainsKey("ValPermutaTer_moa") Then
-                                    where = New JoinCondition("ValPermutaTer_moa", Parameters.ValPermutaTer_moa, "", WhereParameter.Operand.Add, False, Nothing, "MapaOrcamentoAtualizado")
+                                    where = New JoinCondition("ValPermutaTer_moa", Parameters.ValPermutaTer_moa, "", WhereParameter.Operand.Equal, False, Nothing, "MapaOrcamentoAtualizado")
                                     Me._clause.AddJoinCondition(where)
                                 Else
                                     where = Me._clause.JoinConditions("ValPermutaTer_moa")
@@ -314,7 +314,7 @@ Partial Public MustInherit Class _MapaOrcamentoAtualizado
                             Get
                                 Dim where As JoinCondition = Nothing
                                 If Not Me._clause.JoinConditions.ContainsKey("ValPermutaBaixa_moa") Then
-                                    where = New JoinCondition("ValPermutaBaixa_moa", Parameters.ValPermutaBaixa_moa, "", WhereParameter.Operand.Add, False, Nothing, "MapaOrcamentoAtualizado")
+                                    where = New JoinCondition("ValPermutaBaixa_moa", Parameters.ValPermutaBaixa_moa, "", WhereParameter.Operand.Equal, False, Nothing, "MapaOrcamentoAtualizado")
                                     Me._clause.AddJoinCondition(where)
                                 Else
                                     where = Me._clause.JoinConditions("ValPermutaBaixa_moa")
@@ -332,7 +332,7 @@ Partial Public MustInherit Class _MapaOrcamentoAtualizado
                             Get
                                 Dim where As JoinCondition = Nothing
                                 If Not Me._clause.JoinConditions.ContainsKey("ValSaldoIniComis_moa") Then
-                                    where = New JoinCondition("ValSaldoIniComis_moa", Parameters.ValSaldoIniComis_moa, "", WhereParameter.Operand.Add, False, Nothing, "MapaOrcamentoAtualizado")
+                                    where = New JoinCondition("ValSaldoIniComis_moa", Parameters.ValSaldoIniComis_moa, "", WhereParameter.Operand.Equal, False, Nothing, "MapaOrcamentoAtualizado")
                                     Me._clause.AddJoinCondition(where)
                                 Else
                                     where = Me._clause.JoinConditions("ValSaldoIniComis_moa")
@@ -350,7 +350,7 @@ Partial Public MustInherit Class _MapaOrcamentoAtualizado
                             Get
                                 Dim where As JoinCondition = Nothing
                                 If Not Me._clause.JoinConditions.ContainsKey("ValCustoIncorridoAcum_moa") Then
-                                    where = New JoinCondition("ValCustoIncorridoAcum_moa", Parameters.ValCustoIncorridoAcum_moa, "", WhereParameter.Operand.Add, False, Nothing, "MapaOrcamentoAtualizado")
+                                    where = New JoinCondition("ValCustoIncorridoAcum_moa", Parameters.ValCustoIncorridoAcum_moa, "", WhereParameter.Operand.Equal, False, Nothing, "MapaOrcamentoAtualizado")
                                     Me._clause.AddJoinCondition(where)
                                 Else
                                     where = Me._clause.JoinConditions("ValCustoIncorridoAcum_moa")
@@ -368,7 +368,7 @@ Partial Public MustInherit Class _MapaOrcamentoAtualizado
                             Get
                                 Dim where As JoinCondition = Nothing
                                 If Not Me._clause.JoinConditions.ContainsKey("AvpAteHabite_moa") Then
-                                    where = New JoinCondition("AvpAteHabite_moa", Parameters.AvpAteHabite_moa, "", WhereParameter.Operand.Add, False, Nothing, "MapaOrcamentoAtualizado")
+                                    where = New JoinCondition("AvpAteHabite_moa", Parameters.AvpAteHabite_moa, "", WhereParameter.Operand.Equal, False, Nothing, "MapaOrcamentoAtualizado")
                                     Me._clause.AddJoinCondition(where)
                                 Else
                                     where = Me._clause.JoinConditions("AvpAteHabite_moa")
@@ -386,7 +386,7 @@ Partial Public MustInherit Class _MapaOrcamentoAtualizado
                             Get
                                 Dim where As JoinCondition = Nothing
                                 If Not Me._clause.JoinConditions.ContainsKey("AvpTipoDesc_moa") Then
-                                    where = New JoinCondition("AvpTipoDesc_moa", Parameters.AvpTipoDesc_moa, "", WhereParameter.Operand.Add, False, Nothing, "MapaOrcamentoAtualizado")
+                                    where = New JoinCondition("AvpTipoDesc_moa", Parameters.AvpTipoDesc_moa, "", WhereParameter.Operand.Equal, False, Nothing, "MapaOrcamentoAtualizado")
                                     Me._clause.AddJoinCondition(where)
                                 Else
                                     where = Me._clause.JoinConditions("AvpTipoDesc_moa")
@@ -404,7 +404,7 @@ Partial Public MustInherit Class _MapaOrcamentoAtualizado
                             Get
                                 Dim where As JoinCondition = Nothing
                                 If Not Me._clause.JoinConditions.ContainsKey("ValAvpTaxaDesc_moa") Then
-                                    where = New JoinCondition("ValAvpTaxaDesc_moa", Parameters.ValAvpTaxaDesc_moa, "", WhereParameter.Operand.Add, False, Nothing, "MapaOrcamentoAtualizado")
+                                    where = New JoinCondition("ValAvpTaxaDesc_moa", Parameters.ValAvpTaxaDesc_moa, "", WhereParameter.Operand.Equal, False, Nothing, "MapaOrcamentoAtualizado")
                                     Me._clause.AddJoinCondition(where)
                                 Else
                                     where = Me._clause.JoinConditions("ValAvpTaxaDesc_moa")
@@ -422,7 +422,7 @@ Partial Public MustInherit Class _MapaOrcamentoAtualizado
                             Get
                                 Dim where As JoinCondition = Nothing
                                 If Not Me._clause.JoinConditions.ContainsKey("ValTotClienteResolucao_moa") Then
-                                    where = New JoinCondition("ValTotClienteResolucao_moa", Parameters.ValTotClienteResolucao_moa, "", WhereParameter.Operand.Add, False, Nothing, "MapaOrcamentoAtualizado")
+                                    where = New JoinCondition("ValTotClienteResolucao_moa", Parameters.ValTotClienteResolucao_moa, "", WhereParameter.Operand.Equal, False, Nothing, "MapaOrcamentoAtualizado")
                                     Me._clause.AddJoinCondition(where)
                                 Else
                                     where = Me._clause.JoinConditions("ValTotClienteResolucao_moa")
@@ -440,7 +440,7 @@ Partial Public MustInherit Class _MapaOrcamentoAtualizado
                             Get
                                 Dim where As JoinCondition = Nothing
                                 If Not Me._clause.JoinConditions.ContainsKey("ValTotFimCliente_moa") Then
-                                    where = New JoinCondition("ValTotFimCliente_moa", Parameters.ValTotFimCliente_moa, "", WhereParameter.Operand.Add, False, Nothing, "MapaOrcamentoAtualizado")
+                                    where = New JoinCondition("ValTotFimCliente_moa", Parameters.ValTotFimCliente_moa, "", WhereParameter.Operand.Equal, False, Nothing, "MapaOrcamentoAtualizado")
                                     Me._clause.AddJoinCondition(where)
                                 Else
                                     where = Me._clause.JoinConditions("ValTotFimCliente_moa")
@@ -458,7 +458,7 @@ Partial Public MustInherit Class _MapaOrcamentoAtualizado
                             Get
                                 Dim where As JoinCondition = Nothing
                                 If Not Me._clause.JoinConditions.ContainsKey("ValTotFimAdiantCli_moa") Then
-                                    where = New JoinCondition("ValTotFimAdiantCli_moa", Parameters.ValTotFimAdiantCli_moa, "", WhereParameter.Operand.Add, False, Nothing, "MapaOrcamentoAtualizado")
+                                    where = New JoinCondition("ValTotFimAdiantCli_moa", Parameters.ValTotFimAdiantCli_moa, "", WhereParameter.Operand.Equal, False, Nothing, "MapaOrcamentoAtualizado")
                                     Me._clause.AddJoinCondition(where)
                                 Else
                                     where = Me._clause.JoinConditions("ValTotFimAdiantCli_moa")
@@ -476,7 +476,7 @@ Partial Public MustInherit Class _MapaOrcamentoAtualizado
                             Get
                                 Dim where As JoinCondition = Nothing
                                 If Not Me._clause.JoinConditions.ContainsKey("PorcBaseIRPJ_moa") Then
-                                    where = New JoinCondition("PorcBaseIRPJ_moa", Parameters.PorcBaseIRPJ_moa, "", WhereParameter.Operand.Add, False, Nothing, "MapaOrcamentoAtualizado")
+                                    where = New JoinCondition("PorcBaseIRPJ_moa", Parameters.PorcBaseIRPJ_moa, "", WhereParameter.Operand.Equal, False, Nothing, "MapaOrcamentoAtualizado")
                                     Me._clause.AddJoinCondition(where)
                                 Else
                                     where = Me._clause.JoinConditions("PorcBaseIRPJ_moa")
@@ -494,7 +494,7 @@ Partial Public MustInherit Class _MapaOrcamentoAtualizado
                             Get
                                 Dim where As JoinCondition = Nothing
                                 If Not Me._clause.JoinConditions.ContainsKey("PorcBaseCSLL_moa") Then
-                                    where = New JoinCondition("PorcBaseCSLL_moa", Parameters.PorcBaseCSLL_moa, "", WhereParameter.Operand.Add, False, Nothing, "MapaOrcamentoAtualizado")
+                                    where = New JoinCondition("PorcBaseCSLL_moa", Parameters.PorcBaseCSLL_moa, "", WhereParameter.Operand.Equal, False, Nothing, "MapaOrcamentoAtualizado")
                                     Me._clause.AddJoinCondition(where)
                                 Else
                                     where = Me._clause.JoinConditions("PorcBaseCSLL_moa")
@@ -512,7 +512,7 @@ Partial Public MustInherit Class _MapaOrcamentoAtualizado
                             Get
                                 Dim where As JoinCondition = Nothing
                                 If Not Me._clause.JoinConditions.ContainsKey("PorcAliqIRPJ_moa") Then
-                                    where = New JoinCondition("PorcAliqIRPJ_moa", Parameters.PorcAliqIRPJ_moa, "", WhereParameter.Operand.Add, False, Nothing, "MapaOrcamentoAtualizado")
+                                    where = New JoinCondition("PorcAliqIRPJ_moa", Parameters.PorcAliqIRPJ_moa, "", WhereParameter.Operand.Equal, False, Nothing, "MapaOrcamentoAtualizado")
                                     Me._clause.AddJoinCondition(where)
                                 Else
                                     where = Me._clause.JoinConditions("PorcAliqIRPJ_moa")
@@ -530,7 +530,7 @@ Partial Public MustInherit Class _MapaOrcamentoAtualizado
                             Get
                                 Dim where As JoinCondition = Nothing
                                 If Not Me._clause.JoinConditions.ContainsKey("ValIrpjImpDif_moa") Then
-                                    where = New JoinCondition("ValIrpjImpDif_moa", Parameters.ValIrpjImpDif_moa, "", WhereParameter.Operand.Add, False, Nothing, "MapaOrcamentoAtualizado")
+                                    where = New JoinCondition("ValIrpjImpDif_moa", Parameters.ValIrpjImpDif_moa, "", WhereParameter.Operand.Equal, False, Nothing, "MapaOrcamentoAtualizado")
                                     Me._clause.AddJoinCondition(where)
                                 Else
                                     where = Me._clause.JoinConditions("ValIrpjImpDif_moa")
@@ -548,7 +548,7 @@ Partial Public MustInherit Class _MapaOrcamentoAtualizado
                             Get
                                 Dim where As JoinCondition = Nothing
                                 If Not Me._clause.JoinConditions.ContainsKey("PorcAliqCSLL_moa") Then
-                                    where = New JoinCondition("PorcAliqCSLL_moa", Parameters.PorcAliqCSLL_moa, "", WhereParameter.Operand.Add, False, Nothing, "MapaOrcamentoAtualizado")
+                                    where = New JoinCondition("PorcAliqCSLL_moa", Parameters.PorcAliqCSLL_moa, "", WhereParameter.Operand.Equal, False, Nothing, "MapaOrcamentoAtualizado")
                                     Me._clause.AddJoinCondition(where)
                                 Else
                                     where = Me._clause.JoinConditions("PorcAliqCSLL_moa")
@@ -566,7 +566,7 @@ Partial Public MustInherit Class _MapaOrcamentoAtualizado
                             Get
                                 Dim where As JoinCondition = Nothing
                                 If Not Me._clause.JoinConditions.ContainsKey("ValCSLLImpDif_moa") Then
-                                    where = New JoinCondition("ValCSLLImpDif_moa", Parameters.ValCSLLImpDif_moa, "", WhereParameter.Operand.Add, False, Nothing, "MapaOrcamentoAtualizado")
+                                    where = New JoinCondition("ValCSLLImpDif_moa", Parameters.ValCSLLImpDif_moa, "", WhereParameter.Operand.Equal, False, Nothing, "MapaOrcamentoAtualizado")
                                     Me._clause.AddJoinCondition(where)
                                 Else
                                     where = Me._clause.JoinConditions("ValCSLLImpDif_moa")
@@ -584,7 +584,7 @@ Partial Public MustInherit Class _MapaOrcamentoAtualizado
                             Get
                                 Dim where As JoinCondition = Nothing
                                 If Not Me._clause.JoinConditions.ContainsKey("PorcAliqPIS_moa") Then
-                                    where = New JoinCondition("PorcAliqPIS_moa", Parameters.PorcAliqPIS_moa, "", WhereParameter.Operand.Add, False, Nothing, "MapaOrcamentoAtualizado")
+                                    where = New JoinCondition("PorcAliqPIS_moa", Parameters.PorcAliqPIS_moa, "", WhereParameter.Operand.Equal, False, Nothing, "MapaOrcamentoAtualizado")
                                     Me._clause.AddJoinCondition(where)
                                 Else
                                     where = Me._clause.JoinConditions("PorcAliqPIS_moa")
@@ -602,7 +602,7 @@ Partial Public MustInherit Class _MapaOrcamentoAtualizado
                             Get
                                 Dim where As JoinCondition = Nothing
                                 If Not Me._clause.JoinConditions.ContainsKey("ValPISImpDif_moa") Then
-                                    where = New JoinCondition("ValPISImpDif_moa", Parameters.ValPISImpDif_moa, "", WhereParameter.Operand.Add, False, Nothing, "MapaOrcamentoAtualizado")
+                                    where = New JoinCondition("ValPISImpDif_moa", Parameters.ValPISImpDif_moa, "", WhereParameter.Operand.Equal, False, Nothing, "MapaOrcamentoAtualizado")
                                     Me._clause.AddJoinCondition(where)
                                 Else
                                     where = Me._clause.JoinConditions("ValPISImpDif_moa")
@@ -620,7 +620,7 @@ Partial Public MustInherit Class _MapaOrcamentoAtualizado
                             Get
                                 Dim where As JoinCondition = Nothing
                                 If Not Me._clause.JoinConditions.ContainsKey("PorcAliqCOFINS_moa") Then
-                                    where = New JoinCondition("PorcAliqCOFINS_moa", Parameters.PorcAliqCOFINS_moa, "", WhereParameter.Operand.Add, False, Nothing, "MapaOrcamentoAtualizado")
+                                    where = New JoinCondition("PorcAliqCOFINS_moa", Parameters.PorcAliqCOFINS_moa, "", WhereParameter.Operand.Equal, False, Nothing, "MapaOrcamentoAtualizado")
                                     Me._clause.AddJoinCondition(where)
                                 Else
                                     where = Me._clause.JoinConditions("PorcAliqCOFINS_moa")
@@ -638,7 +638,7 @@ Partial Public MustInherit Class _MapaOrcamentoAtualizado
                             Get
                                 Dim where As JoinCondition = Nothing
                                 If Not Me._clause.JoinConditions.ContainsKey("ValCOFINSImpDif_moa") Then
-                                    where = New JoinCondition("ValCOFINSImpDif_moa", Parameters.ValCOFINSImpDif_moa, "", WhereParameter.Operand.Add, False, Nothing, "MapaOrcamentoAtualizado")
+                                    where = New JoinCondition("ValCOFINSImpDif_moa", Parameters.ValCOFINSImpDif_moa, "", WhereParameter.Operand.Equal, False, Nothing, "MapaOrcamentoAtualizado")
                                     Me._clause.AddJoinCondition(where)
                                 Else
                                     where = Me._clause.JoinConditions("ValCOFINSImpDif_moa")
@@ -656,7 +656,7 @@ Partial Public MustInherit Class _MapaOrcamentoAtualizado
                             Get
                                 Dim where As JoinCondition = Nothing
                                 If Not Me._clause.JoinConditions.ContainsKey("ValTotRecContrAcumulada_moa") Then
-                                    where = New JoinCondition("ValTotRecContrAcumulada_moa", Parameters.ValTotRecContrAcumulada_moa, "", WhereParameter.Operand.Add, False, Nothing, "MapaOrcamentoAtualizado")
+                                    where = New JoinCondition("ValTotRecContrAcumulada_moa", Parameters.ValTotRecContrAcumulada_moa, "", WhereParameter.Operand.Equal, False, Nothing, "MapaOrcamentoAtualizado")
                                     Me._clause.AddJoinCondition(where)
                                 Else
                                     where = Me._clause.JoinConditions("ValTotRecContrAcumulada_moa")
@@ -674,7 +674,7 @@ Partial Public MustInherit Class _MapaOrcamentoAtualizado
                             Get
                                 Dim where As JoinCondition = Nothing
                                 If Not Me._clause.JoinConditions.ContainsKey("ValLimiteAdicIRPJ_moa") Then
-                                    where = New JoinCondition("ValLimiteAdicIRPJ_moa", Parameters.ValLimiteAdicIRPJ_moa, "", WhereParameter.Operand.Add, False, Nothing, "MapaOrcamentoAtualizado")
+                                    where = New JoinCondition("ValLimiteAdicIRPJ_moa", Parameters.ValLimiteAdicIRPJ_moa, "", WhereParameter.Operand.Equal, False, Nothing, "MapaOrcamentoAtualizado")
                                     Me._clause.AddJoinCondition(where)
                                 Else
                                     where = Me._clause.JoinConditions("ValLimiteAdicIRPJ_moa")
@@ -692,7 +692,7 @@ Partial Public MustInherit Class _MapaOrcamentoAtualizado
                             Get
                                 Dim where As JoinCondition = Nothing
                                 If Not Me._clause.JoinConditions.ContainsKey("PorcAliqAdicIRPJ_moa") Then
-                                    where = New JoinCondition("PorcAliqAdicIRPJ_moa", Parameters.PorcAliqAdicIRPJ_moa, "", WhereParameter.Operand.Add, False, Nothing, "MapaOrcamentoAtualizado")
+                                    where = New JoinCondition("PorcAliqAdicIRPJ_moa", Parameters.PorcAliqAdicIRPJ_moa, "", WhereParameter.Operand.Equal, False, Nothing, "MapaOrcamentoAtualizado")
                                     Me._clause.AddJoinCondition(where)
                                 Else
                                     where = Me._clause.JoinConditions("PorcAliqAdicIRPJ_moa")

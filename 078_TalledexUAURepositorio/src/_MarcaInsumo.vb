@@ -846,7 +846,7 @@ Public MustInherit Class _MarcaInsumo
             Me._joinparameter.JoinConditions.Clear()
         End Sub
 
-        Public Function AddJoinCondition(FromJoinClause As JoinClause, ColumnParameter As UAUADODB.Parameter, Optional Operand As Talledex.UAU.DAL.WhereParameter.Operand = Talledex.UAU.DAL.WhereParameter.Operand.EqualTo) As JoinCondition
+        Public Function AddJoinCondition(FromJoinClause As JoinClause, ColumnParameter As UAUADODB.Parameter, Optional Operand As Talledex.UAU.DAL.WhereParameter.Operand = Talledex.UAU.DAL.WhereParameter.Operand.Equal) As JoinCondition
 
             Dim JoinedColumn As String
 

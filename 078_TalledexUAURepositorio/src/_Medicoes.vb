@@ -2771,7 +2771,7 @@ Public MustInherit Class _Medicoes
 	''' that row is overwritten. Otherwise a new row is added. With no rows loaded, the key
 	''' lookup is skipped.
 	''' </summary>
-	Public Sub AddNew(ByVal objMedicoesInfo As MedicoesInfo)
+	Public Overloads Sub AddNew(ByVal objMedicoesInfo As MedicoesInfo)
 
 		Try
 			ValidaDados(objMedicoesInfo)

@@ -328,7 +328,7 @@ Public MustInherit Class _MeiosDeRecebimento
         End Try
     End Sub
 
-    Public Sub AddNew(objMeiosDeRecebimentoInfo As MeiosDeRecebimentoInfo)
+    Public Overloads Sub AddNew(objMeiosDeRecebimentoInfo As MeiosDeRecebimentoInfo)
         Try
             ValidaDados(objMeiosDeRecebimentoInfo)
 

@@ -868,7 +868,7 @@ Public MustInherit Class _ModVenCap
 		''' name is used. Operand only applies when a new condition is created; an existing one
 		''' keeps its own operand.
 		''' </summary>
-		Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equals_To) As JoinCondition		
+		Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition		
 			Dim column As String
 			If FromJoinClause Is Nothing Then
 				column = ColumnParameter.Name.Replace("@", "")

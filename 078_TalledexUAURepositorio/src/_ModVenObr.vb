@@ -1329,7 +1329,7 @@ Public MustInherit Class _ModVenObr
 
     End Sub
 
-    Public Sub AddNew(ByVal objModVenObrInfo As ModVenObrInfo)
+    Public Overloads Sub AddNew(ByVal objModVenObrInfo As ModVenObrInfo)
 
         Try
 

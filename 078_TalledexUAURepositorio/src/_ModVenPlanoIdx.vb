@@ -400,7 +400,7 @@ Public MustInherit Class _ModVenPlanoIdx
         End Try
     End Sub
 
-    Public Sub AddNew(objModVenPlanoIdxInfo As ModVenPlanoIdxInfo)
+    Public Overloads Sub AddNew(objModVenPlanoIdxInfo As ModVenPlanoIdxInfo)
 
         Try
             

@@ -1057,7 +1057,7 @@ Public MustInherit Class _ModeloContratoWeb
            End Try
        End Sub
 
-       Public Sub AddNew(ByVal objModeloContratoWebInfo As ModeloContratoWebInfo)
+       Public Overloads Sub AddNew(ByVal objModeloContratoWebInfo As ModeloContratoWebInfo)
            Try
                ValidaDados(objModeloContratoWebInfo)
                ' With no rows loaded, a new row is always added. Otherwise the key is looked up

@@ -1542,7 +1542,7 @@ Public MustInherit Class _MotivoLic
 	'
 	'Utilizando o preenchimento de dados do banco
 	'Foi verificado, removendo os valores default.
-	Public Sub AddNew(ByVal objMotivoLicInfo As MotivoLicInfo)
+	Public Overloads Sub AddNew(ByVal objMotivoLicInfo As MotivoLicInfo)
 
 		Try
             ValidaDados(objMotivoLicInfo)

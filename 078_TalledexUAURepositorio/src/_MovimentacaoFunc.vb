@@ -520,7 +520,7 @@ Public MustInherit Class _MovimentacaoFunc
 
 #Region "AddNew Function"
 
-    Public Sub AddNew(ByVal objMovimentacaoFuncInfo As MovimentacaoFuncInfo)
+    Public Overloads Sub AddNew(ByVal objMovimentacaoFuncInfo As MovimentacaoFuncInfo)
         Try
             'DONE: VALIDAÇÃO DE AddNew
             Me.ValidaDados(objMovimentacaoFuncInfo)

@@ -1007,7 +1007,7 @@ Public MustInherit Class _NaturezaJur
     ''' overwritten. Otherwise a new row is added, and on an empty set a row is always added without
     ''' searching.
     ''' </summary>
-    Public Sub AddNew(ByVal objNaturezaJurInfo As NaturezaJurInfo)
+    Public Overloads Sub AddNew(ByVal objNaturezaJurInfo As NaturezaJurInfo)
         Try
             ValidaDados(objNaturezaJurInfo)
 

@@ -995,7 +995,7 @@ Inherits SqlClientEntity
     ''' Validation runs before the cursor moves or a row is added, so an invalid info leaves the
     ''' recordset untouched.
     ''' </summary>
-    Public Sub AddNew(ByVal objNaturezaOperacaoInfo As NaturezaOperacaoInfo)
+    Public Overloads Sub AddNew(ByVal objNaturezaOperacaoInfo As NaturezaOperacaoInfo)
         Try
             Me.ValidaDados(objNaturezaOperacaoInfo)
             ' With rows loaded, an info whose key already exists overwrites that row instead of

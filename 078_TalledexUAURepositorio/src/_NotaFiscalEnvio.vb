@@ -796,7 +796,7 @@ Public MustInherit Class _NotaFiscalEnvio
 		''' <param name="ColumnParameter">Parametro com o nome da coluna que será adicionada na condição</param>
 		''' <param name="Operand">Operador da Condição (Pode ser: AND, OR, AND NOT, OR NOT)</param>
 		''' <returns>Retorna uma condição associada ao alias da tabela que foi definida na clausula JOIN</returns>
-		Public Function AddJoinCondition(FromJoinClause as JoinClause, ColumnParameter as Parameter, Optional Operand as WhereParameter.Operand = WhereParameter.Operand.AND) as JoinCondition
+		Public Function AddJoinCondition(FromJoinClause as JoinClause, ColumnParameter as Parameter, Optional Operand as WhereParameter.Operand = WhereParameter.Operand.Equal) as JoinCondition
 
 			Dim retorno As JoinCondition
 			Dim JoinColName As String

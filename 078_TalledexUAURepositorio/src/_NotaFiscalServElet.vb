@@ -2275,7 +2275,7 @@ End Sub
 ''' Adiciona um registro na tabela.
 ''' </summary>
 ''' <param name="objNotaFiscalServEletInfo">Objeto - NotaFiscalServElet Info</param>
-Public Sub AddNew(ByVal objNotaFiscalServEletInfo As NotaFiscalServEletInfo)
+Public Overloads Sub AddNew(ByVal objNotaFiscalServEletInfo As NotaFiscalServEletInfo)
 Try
 ValidaDados(objNotaFiscalServEletInfo)
 

@@ -976,7 +976,7 @@ End Class
 
 
     ''' <exclude/>
-	Public Sub AddNew(ByVal objNotasFiscaisAprovadasInfo As NotasFiscaisAprovadasInfo)
+	Public Overloads Sub AddNew(ByVal objNotasFiscaisAprovadasInfo As NotasFiscaisAprovadasInfo)
 		Try
             ValidaDados(objNotasFiscaisAprovadasInfo)
 			

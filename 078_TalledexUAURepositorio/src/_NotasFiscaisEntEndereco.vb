@@ -1755,7 +1755,7 @@ Public MustInherit Class _NotasFiscaisEntEndereco
     ''' it first looks for the same key. If the key is found, that row is overwritten, so no
     ''' second row with the same key is added.
     ''' </summary>
-    Public Sub AddNew(objNotasFiscaisEntEnderecoInfo As NotasFiscaisEntEnderecoInfo)
+    Public Overloads Sub AddNew(objNotasFiscaisEntEnderecoInfo As NotasFiscaisEntEnderecoInfo)
 
         Try
 

@@ -1309,7 +1309,7 @@ Public MustInherit Class _NotasFiscaisEntXML
 	        Me._joinparameter.JoinConditions.Clear()
         End Sub 
 
-        Public Function AddJoinCondition(ByVal FromJoinClause As _NotasFiscaisEntXML.JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Igual_a) As JoinCondition 
+        Public Function AddJoinCondition(ByVal FromJoinClause As _NotasFiscaisEntXML.JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition 
 	        Dim Cond As JoinCondition
 	        Dim FromField As String
 

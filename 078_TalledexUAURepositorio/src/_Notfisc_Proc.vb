@@ -802,7 +802,7 @@ Inherits Talledex.UAU.DAL.DynamicQuery.ListJoinsParameter
    ''' When rows are loaded, a row with the same key is searched for first. If one is found, the
    ''' assignments below overwrite that row instead of adding a second row with the same key.
    ''' </summary>
-   Public Sub AddNew(ByVal objNotfisc_ProcInfo As Notfisc_ProcInfo)
+   Public Overloads Sub AddNew(ByVal objNotfisc_ProcInfo As Notfisc_ProcInfo)
 		Try
 			ValidaDados(objNotfisc_ProcInfo)	
 			If Me.RowCount <> 0 Then

@@ -453,7 +453,7 @@ Public MustInherit Class _NovidadesVersaoUsuario
     ''' Este método adiciona ou altera um registro de NovidadesVersaoUsuario usando uma classe NovidadesVersaoUsuarioInfo.
     ''' </summary>
     ''' <param name="objNovidadesVersaoUsuarioInfo">Referência a classe NovidadesVersaoUsuarioInfo.</param>
-    Public Sub AddNew(ByVal objNovidadesVersaoUsuarioInfo As NovidadesVersaoUsuarioInfo)
+    Public Overloads Sub AddNew(ByVal objNovidadesVersaoUsuarioInfo As NovidadesVersaoUsuarioInfo)
         Try
             ValidaDados(objNovidadesVersaoUsuarioInfo)
             ' With no rows loaded, a new row is always added. Otherwise the key is searched first.

@@ -305,7 +305,7 @@ Public MustInherit Class _NumControl
 		End Try
 	End Sub
 	
-    Public Sub AddNew(ByVal objNumControlInfo As NumControlInfo)
+    Public Overloads Sub AddNew(ByVal objNumControlInfo As NumControlInfo)
         Try
             ValidaDados(objNumControlInfo)
             ' RowCount is an Integer used as a condition, so any nonzero count counts as true.

@@ -1251,7 +1251,7 @@ Public MustInherit Class _ObrUsrPerm
     ''' Validation runs first, so a missing required field throws before the current row is
     ''' moved or a row is added.
     ''' </summary>
-    Public Sub AddNew(objObrUsrPermInfo As ObrUsrPermInfo)
+    Public Overloads Sub AddNew(objObrUsrPermInfo As ObrUsrPermInfo)
         Try
 
             ValidaDados(objObrUsrPermInfo)

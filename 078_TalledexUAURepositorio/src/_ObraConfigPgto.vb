@@ -438,7 +438,7 @@ Public MustInherit Class _ObraConfigPgto
     ''' Validates first, so nothing is added or changed when required fields are missing. The values
     ''' are then copied into the current row.
     ''' </summary>
-    Public Sub AddNew(ByVal objObraConfigPgtoInfo As ObraConfigPgtoInfo)
+    Public Overloads Sub AddNew(ByVal objObraConfigPgtoInfo As ObraConfigPgtoInfo)
         Try
 
             ValidaDados(objObraConfigPgtoInfo)

@@ -1552,7 +1552,7 @@ Public MustInherit Class _ObraEmpreendedor
     ''' a new row. The effect is add-or-replace on the loaded set, never a duplicate key in
     ''' memory.
     ''' </summary>
-    Public Sub AddNew(ByVal objObraEmpreendedorInfo As ObraEmpreendedorInfo)
+    Public Overloads Sub AddNew(ByVal objObraEmpreendedorInfo As ObraEmpreendedorInfo)
         Try
 
             ValidaDados(objObraEmpreendedorInfo)

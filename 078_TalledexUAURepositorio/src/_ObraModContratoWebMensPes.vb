@@ -1289,7 +1289,7 @@ Public MustInherit Class _ObraModContratoWebMensPes
     ''' not found. A duplicate key therefore overwrites the existing cached row rather than
     ''' adding a second one. When no rows are loaded, a new row is always added.
     ''' </summary>
-    Public Sub AddNew(ByVal objObraModContratoWebMensPesInfo as ObraModContratoWebMensPesInfo)
+    Public Overloads Sub AddNew(ByVal objObraModContratoWebMensPesInfo as ObraModContratoWebMensPesInfo)
 
         Try
             ValidaDados(objObraModContratoWebMensPesInfo)

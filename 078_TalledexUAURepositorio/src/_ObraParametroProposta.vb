@@ -1095,7 +1095,7 @@ Public MustInherit Class _ObraParametroProposta
 
        End Sub
 
-       Public Sub AddNew(objObraParametroPropostaInfo as ObraParametroPropostaInfo)
+       Public Overloads Sub AddNew(objObraParametroPropostaInfo as ObraParametroPropostaInfo)
 
            Try
                ' Validation runs first, so a rejected object leaves the recordset unmoved and

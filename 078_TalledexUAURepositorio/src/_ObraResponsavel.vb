@@ -442,7 +442,7 @@ Public MustInherit Class _ObraResponsavel
 
         Public Function AddJoinCondition( ByVal FromJoinClause as JoinClause, _
                                           ByVal  ColumnParameter As Parameter, _
-                                          optional ByVal Operand as WhereParameter.Operand = WhereParameter.Operand.Automatic) As JoinCondition
+                                          optional ByVal Operand as WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition
 
             Dim strItemName As String
             If FromJoinClause is Nothing Then

@@ -1059,7 +1059,7 @@ Private Sub ValidaDELETE(ByVal Empresa_owf As Int16 , ByVal NumVcwf_owf As Int32
     ''' key exists, it is updated in place instead of being duplicated. With no rows loaded, no
     ''' search is needed.
     ''' </summary>
-    Public Sub AddNew(ByVal objObraWorkflowInfo As ObraWorkflowInfo)
+    Public Overloads Sub AddNew(ByVal objObraWorkflowInfo As ObraWorkflowInfo)
         Try
             ValidaDados(objObraWorkflowInfo)
 

@@ -288,7 +288,7 @@ Public MustInherit Class _OcorrenciaDiarioObra
 				_JoinParameter.JoinConditions.Clear()
 			End Sub
 			
-			Public function AddJoinCondition(ByVal FromJoinClause as JoinClause,ByVal ColumnParameter as UAUADODB.Parameter, Optional ByVal Operand as  Talledex.UAU.DAL.WhereParameter.Operand = WhereParameter.Operand.Comma) as JoinCondition
+			Public function AddJoinCondition(ByVal FromJoinClause as JoinClause,ByVal ColumnParameter as UAUADODB.Parameter, Optional ByVal Operand as  Talledex.UAU.DAL.WhereParameter.Operand = WhereParameter.Operand.Equal) as JoinCondition
 			
 				' The key is "[alias].[column]". For example, alias D with parameter
 				' @NumDiario_odo gives "[D].[NumDiario_odo]". A second call with the same alias

@@ -1087,7 +1087,7 @@ Public MustInherit Class _OcorrenciaRestricao
     ''' Instancia uma nova Ocorrencia Restricao  e atribui os valores do 
     ''' VO para o BO
     ''' </summary>
-    Public Sub AddNew(objOcorrenciaRestricaoInfo As OcorrenciaRestricaoInfo)
+    Public Overloads Sub AddNew(objOcorrenciaRestricaoInfo As OcorrenciaRestricaoInfo)
         Try
             ValidaDados(objOcorrenciaRestricaoInfo)
 

@@ -343,7 +343,7 @@ End Function
     ''' Adiciona um novo registro para alteração (INSERT)
     ''' </summary>
     ''' <param name="objOcorrenciasObraInfo"></param>
-    Public Sub AddNew(objOcorrenciasObraInfo As OcorrenciasObraInfo)
+    Public Overloads Sub AddNew(objOcorrenciasObraInfo As OcorrenciasObraInfo)
 		Try   
 
             ' Passo 01 - Valida os dados antes de prosseguir com a operação.

@@ -1054,7 +1054,7 @@ Public MustInherit Class _OrcaPlanTotal
     ''' Implementação padrão do método AddNew(OrcaPlanTotalInfo) da camada Repositorio.SqlClient. Esta função não deve ser reimplementada.
     ''' </summary>
     ''' <param name="objOrcaPlanTotalInfo">Informações para serem armazenadas na base de dados. Este parâmetro contém os valores que serão armazenados na base de dados.</param>
-    Public Sub AddNew(ByVal objOrcaPlanTotalInfo As OrcaPlanTotalInfo)
+    Public Overloads Sub AddNew(ByVal objOrcaPlanTotalInfo As OrcaPlanTotalInfo)
         Try
 
 

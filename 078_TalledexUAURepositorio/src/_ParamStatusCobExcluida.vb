@@ -370,7 +370,7 @@ Public MustInherit Class _ParamStatusCobExcluida
 
 #Region "Métodos Públicos que manipulam Dados"
 
-	Public Sub AddNew(ByVal objParamStatusCobExcluidaInfo As ParamStatusCobExcluidaInfo)
+	Public Overloads Sub AddNew(ByVal objParamStatusCobExcluidaInfo As ParamStatusCobExcluidaInfo)
 
 		Try
 			ValidaDados(objParamStatusCobExcluidaInfo)

@@ -973,7 +973,7 @@ Public MustInherit Class _ParametroCobCertificado
         End Try
     End Sub
 
-    Public Sub AddNew(ByVal objParametroCobCertificadoInfo As ParametroCobCertificadoInfo)
+    Public Overloads Sub AddNew(ByVal objParametroCobCertificadoInfo As ParametroCobCertificadoInfo)
         Try
             ValidaDados(objParametroCobCertificadoInfo)
 

@@ -407,7 +407,7 @@ Private Sub ValidaDadosNotNull(objParametroCobrancaObraTipoParcInfo As Parametro
 	End Try
 End Sub
 
-Public Sub AddNew(objParametroCobrancaObraTipoParcInfo as ParametroCobrancaObraTipoParcInfo)
+Public Overloads Sub AddNew(objParametroCobrancaObraTipoParcInfo as ParametroCobrancaObraTipoParcInfo)
 	Try
 
 		' Validation runs before any row is added or positioned, so an info that fails

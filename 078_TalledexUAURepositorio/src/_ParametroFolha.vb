@@ -2326,7 +2326,7 @@ Public MustInherit Class _ParametroFolha
     ''' of duplicating. Columns that are null in the info object are written as null, not as that
     ''' object's defaults.
     ''' </summary>
-    Public Sub AddNew(ByVal objParametroFolhaInfo As ParametroFolhaInfo)
+    Public Overloads Sub AddNew(ByVal objParametroFolhaInfo As ParametroFolhaInfo)
         Try
             ValidaDados(objParametroFolhaInfo)
 

@@ -1416,7 +1416,7 @@ Public MustInherit Class _ParametroGeral
 	''' Fills a row from the info object, reusing an existing row with the same key when one is
 	''' loaded.
 	''' </summary>
-	Public Sub AddNew(ByVal objParametroGeralInfo As ParametroGeralInfo)
+	Public Overloads Sub AddNew(ByVal objParametroGeralInfo As ParametroGeralInfo)
 		
 		Try 	
 			ValidaDados(objParametroGeralInfo)

@@ -2415,7 +2415,7 @@ Public MustInherit Class _ParametroRescisao
     ''' Fills the in-memory row for this key. A new row is added when the set is empty or the key is
     ''' not found; otherwise the existing row is overwritten in place.
     ''' </summary>
-    Public Sub AddNew(objParametroRescisaoInfo As ParametroRescisaoInfo)
+    Public Overloads Sub AddNew(objParametroRescisaoInfo As ParametroRescisaoInfo)
         Try
             ValidaDados(objParametroRescisaoInfo)
             ' With no rows there is nothing to search, so FindByPrimaryKey is skipped and a row is

@@ -1321,7 +1321,7 @@ Public MustInherit Class _ParametrosProjContrato
 
 #Region "Métodos de manipulação dos dados"
 
-    Public Sub AddNew(ByVal objParametrosProjContratoInfo As ParametrosProjContratoInfo)
+    Public Overloads Sub AddNew(ByVal objParametrosProjContratoInfo As ParametrosProjContratoInfo)
         Try
             ' Insere os dados da entidade de negócio na Base
             ValidaDados(objParametrosProjContratoInfo)

@@ -1436,7 +1436,7 @@ Dim mensagem As String = ""
 
 End Sub
 
-Public Sub AddNew (ByVal objParcCotConfInfo as ParcCotConfInfo )
+Public Overloads Sub AddNew (ByVal objParcCotConfInfo as ParcCotConfInfo )
 
 	Try
 		ValidaDados (objParcCotConfInfo )

@@ -896,7 +896,7 @@ Public MustInherit Class _ParcFinGerada
         End Try
 	End Sub
 	
-    Public Sub AddNew(ByVal objParcFinGeradaInfo As ParcFinGeradaInfo)
+    Public Overloads Sub AddNew(ByVal objParcFinGeradaInfo As ParcFinGeradaInfo)
         Try
             ' Validation runs before any lookup or add, so invalid input leaves the rows and the
             ' cursor position as they were.

@@ -748,7 +748,7 @@ Public MustInherit Class _ParcProcEstornoCusto
 			
 	End Sub
 		
-	Public Sub AddNew(ByVal objParcProcEstornoCustoInfo As ParcProcEstornoCustoInfo)
+	Public Overloads Sub AddNew(ByVal objParcProcEstornoCustoInfo As ParcProcEstornoCustoInfo)
 			
 			
 		Try	

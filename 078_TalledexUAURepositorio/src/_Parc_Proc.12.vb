@@ -23,7 +23,7 @@ Partial Public MustInherit Class _Parc_Proc
 						' New conditions start with the equality operand and name "Parc_Proc" as
 						' their table. Change the operand on the returned object instead of here,
 						' or every column's join default changes.
-						Dim e As New Talledex.UAU.DAL.JoinCondition("Grupo_Proc", _Parc_Proc.Parameters.Grupo_Proc, "", Talledex.UAU.DAL.WhereParameter.Operand.IsEqual, False, Nothing, "Parc_Proc")
+						Dim e As New Talledex.UAU.DAL.JoinCondition("Grupo_Proc", _Parc_Proc.Parameters.Grupo_Proc, "", Talledex.UAU.DAL.WhereParameter.Operand.Equal, False, Nothing, "Parc_Proc")
 						' Adding before returning is what lets the next read find this object. If
 						' it were returned without being added, changes made to it would not be
 						' part of the clause.
@@ -38,7 +38,7 @@ Partial Public MustInherit Class _Parc_Proc
 					If _clause.JoinConditions.ContainsKey("DocFiscal_Proc") Then
 						Return _clause.JoinConditions("DocFiscal_Proc")
 					Else
-						Dim e As New Talledex.UAU.DAL.JoinCondition("DocFiscal_Proc", _Parc_Proc.Parameters.DocFiscal_Proc, "", Talledex.UAU.DAL.WhereParameter.Operand.IsEqual, False, Nothing, "Parc_Proc")
+						Dim e As New Talledex.UAU.DAL.JoinCondition("DocFiscal_Proc", _Parc_Proc.Parameters.DocFiscal_Proc, "", Talledex.UAU.DAL.WhereParameter.Operand.Equal, False, Nothing, "Parc_Proc")
 						_clause.AddJoinCondition(e)
 						Return e
 					End If
@@ -50,7 +50,7 @@ Partial Public MustInherit Class _Parc_Proc
 					If _clause.JoinConditions.ContainsKey("ObsPag_Proc") Then
 						Return _clause.JoinConditions("ObsPag_Proc")
 					Else
-						Dim e As New Talledex.UAU.DAL.JoinCondition("ObsPag_Proc", _Parc_Proc.Parameters.ObsPag_Proc, "", Talledex.UAU.DAL.WhereParameter.Operand.IsEqual, False, Nothing, "Parc_Proc")
+						Dim e As New Talledex.UAU.DAL.JoinCondition("ObsPag_Proc", _Parc_Proc.Parameters.ObsPag_Proc, "", Talledex.UAU.DAL.WhereParameter.Operand.Equal, False, Nothing, "Parc_Proc")
 						_clause.AddJoinCondition(e)
 						Return e
 					End If
@@ -62,7 +62,7 @@ Partial Public MustInherit Class _Parc_Proc
 					If _clause.JoinConditions.ContainsKey("ObsEntreg_Proc") Then
 						Return _clause.JoinConditions("ObsEntreg_Proc")
 					Else
-						Dim e As New Talledex.UAU.DAL.JoinCondition("ObsEntreg_Proc", _Parc_Proc.Parameters.ObsEntreg_Proc, "", Talledex.UAU.DAL.WhereParameter.Operand.IsEqual, False, Nothing, "Parc_Proc")
+						Dim e As New Talledex.UAU.DAL.JoinCondition("ObsEntreg_Proc", _Parc_Proc.Parameters.ObsEntreg_Proc, "", Talledex.UAU.DAL.WhereParameter.Operand.Equal, False, Nothing, "Parc_Proc")
 						_clause.AddJoinCondition(e)
 						Return e
 					End If
@@ -74,7 +74,7 @@ Partial Public MustInherit Class _Parc_Proc
 					If _clause.JoinConditions.ContainsKey("DtDocFisc_Proc") Then
 						Return _clause.JoinConditions("DtDocFisc_Proc")
 					Else
-						Dim e As New Talledex.UAU.DAL.JoinCondition("DtDocFisc_Proc", _Parc_Proc.Parameters.DtDocFisc_Proc, "", Talledex.UAU.DAL.WhereParameter.Operand.IsEqual, False, Nothing, "Parc_Proc")
+						Dim e As New Talledex.UAU.DAL.JoinCondition("DtDocFisc_Proc", _Parc_Proc.Parameters.DtDocFisc_Proc, "", Talledex.UAU.DAL.WhereParameter.Operand.Equal, False, Nothing, "Parc_Proc")
 						_clause.AddJoinCondition(e)
 						Return e
 					End If
@@ -86,7 +86,7 @@ Partial Public MustInherit Class _Parc_Proc
 					If _clause.JoinConditions.ContainsKey("DtEnvio_Proc") Then
 						Return _clause.JoinConditions("DtEnvio_Proc")
 					Else
-						Dim e As New Talledex.UAU.DAL.JoinCondition("DtEnvio_Proc", _Parc_Proc.Parameters.DtEnvio_Proc, "", Talledex.UAU.DAL.WhereParameter.Operand.IsEqual, False, Nothing, "Parc_Proc")
+						Dim e As New Talledex.UAU.DAL.JoinCondition("DtEnvio_Proc", _Parc_Proc.Parameters.DtEnvio_Proc, "", Talledex.UAU.DAL.WhereParameter.Operand.Equal, False, Nothing, "Parc_Proc")
 						_clause.AddJoinCondition(e)
 						Return e
 					End If
@@ -98,7 +98,7 @@ Partial Public MustInherit Class _Parc_Proc
 					If _clause.JoinConditions.ContainsKey("AgCedente_Proc") Then
 						Return _clause.JoinConditions("AgCedente_Proc")
 					Else
-						Dim e As New Talledex.UAU.DAL.JoinCondition("AgCedente_Proc", _Parc_Proc.Parameters.AgCedente_Proc, "", Talledex.UAU.DAL.WhereParameter.Operand.IsEqual, False, Nothing, "Parc_Proc")
+						Dim e As New Talledex.UAU.DAL.JoinCondition("AgCedente_Proc", _Parc_Proc.Parameters.AgCedente_Proc, "", Talledex.UAU.DAL.WhereParameter.Operand.Equal, False, Nothing, "Parc_Proc")
 						_clause.AddJoinCondition(e)
 						Return e
 					End If
@@ -110,7 +110,7 @@ Partial Public MustInherit Class _Parc_Proc
 					If _clause.JoinConditions.ContainsKey("CodigoCedente_Proc") Then
 						Return _clause.JoinConditions("CodigoCedente_Proc")
 					Else
-						Dim e As New Talledex.UAU.DAL.JoinCondition("CodigoCedente_Proc", _Parc_Proc.Parameters.CodigoCedente_Proc, "", Talledex.UAU.DAL.WhereParameter.Operand.IsEqual, False, Nothing, "Parc_Proc")
+						Dim e As New Talledex.UAU.DAL.JoinCondition("CodigoCedente_Proc", _Parc_Proc.Parameters.CodigoCedente_Proc, "", Talledex.UAU.DAL.WhereParameter.Operand.Equal, False, Nothing, "Parc_Proc")
 						_clause.AddJoinCondition(e)
 						Return e
 					End If
@@ -122,7 +122,7 @@ Partial Public MustInherit Class _Parc_Proc
 					If _clause.JoinConditions.ContainsKey("NossoNumero_Proc") Then
 						Return _clause.JoinConditions("NossoNumero_Proc")
 					Else
-						Dim e As New Talledex.UAU.DAL.JoinCondition("NossoNumero_Proc", _Parc_Proc.Parameters.NossoNumero_Proc, "", Talledex.UAU.DAL.WhereParameter.Operand.IsEqual, False, Nothing, "Parc_Proc")
+						Dim e As New Talledex.UAU.DAL.JoinCondition("NossoNumero_Proc", _Parc_Proc.Parameters.NossoNumero_Proc, "", Talledex.UAU.DAL.WhereParameter.Operand.Equal, False, Nothing, "Parc_Proc")
 						_clause.AddJoinCondition(e)
 						Return e
 					End If
@@ -134,7 +134,7 @@ Partial Public MustInherit Class _Parc_Proc
 					If _clause.JoinConditions.ContainsKey("ObraFisc_Proc") Then
 						Return _clause.JoinConditions("ObraFisc_Proc")
 					Else
-						Dim e As New Talledex.UAU.DAL.JoinCondition("ObraFisc_Proc", _Parc_Proc.Parameters.ObraFisc_Proc, "", Talledex.UAU.DAL.WhereParameter.Operand.IsEqual, False, Nothing, "Parc_Proc")
+						Dim e As New Talledex.UAU.DAL.JoinCondition("ObraFisc_Proc", _Parc_Proc.Parameters.ObraFisc_Proc, "", Talledex.UAU.DAL.WhereParameter.Operand.Equal, False, Nothing, "Parc_Proc")
 						_clause.AddJoinCondition(e)
 						Return e
 					End If
@@ -146,7 +146,7 @@ Partial Public MustInherit Class _Parc_Proc
 					If _clause.JoinConditions.ContainsKey("EndEntr_Proc") Then
 						Return _clause.JoinConditions("EndEntr_Proc")
 					Else
-						Dim e As New Talledex.UAU.DAL.JoinCondition("EndEntr_Proc", _Parc_Proc.Parameters.EndEntr_Proc, "", Talledex.UAU.DAL.WhereParameter.Operand.IsEqual, False, Nothing, "Parc_Proc")
+						Dim e As New Talledex.UAU.DAL.JoinCondition("EndEntr_Proc", _Parc_Proc.Parameters.EndEntr_Proc, "", Talledex.UAU.DAL.WhereParameter.Operand.Equal, False, Nothing, "Parc_Proc")
 						_clause.AddJoinCondition(e)
 						Return e
 					End If
@@ -158,7 +158,7 @@ Partial Public MustInherit Class _Parc_Proc
 					If _clause.JoinConditions.ContainsKey("EndPag_Proc") Then
 						Return _clause.JoinConditions("EndPag_Proc")
 					Else
-						Dim e As New Talledex.UAU.DAL.JoinCondition("EndPag_Proc", _Parc_Proc.Parameters.EndPag_Proc, "", Talledex.UAU.DAL.WhereParameter.Operand.IsEqual, False, Nothing, "Parc_Proc")
+						Dim e As New Talledex.UAU.DAL.JoinCondition("EndPag_Proc", _Parc_Proc.Parameters.EndPag_Proc, "", Talledex.UAU.DAL.WhereParameter.Operand.Equal, False, Nothing, "Parc_Proc")
 						_clause.AddJoinCondition(e)
 						Return e
 					End If
@@ -170,7 +170,7 @@ Partial Public MustInherit Class _Parc_Proc
 					If _clause.JoinConditions.ContainsKey("NumReg_Proc") Then
 						Return _clause.JoinConditions("NumReg_Proc")
 					Else
-						Dim e As New Talledex.UAU.DAL.JoinCondition("NumReg_Proc", _Parc_Proc.Parameters.NumReg_Proc, "", Talledex.UAU.DAL.WhereParameter.Operand.IsEqual, False, Nothing, "Parc_Proc")
+						Dim e As New Talledex.UAU.DAL.JoinCondition("NumReg_Proc", _Parc_Proc.Parameters.NumReg_Proc, "", Talledex.UAU.DAL.WhereParameter.Operand.Equal, False, Nothing, "Parc_Proc")
 						_clause.AddJoinCondition(e)
 						Return e
 					End If
@@ -182,7 +182,7 @@ Partial Public MustInherit Class _Parc_Proc
 					If _clause.JoinConditions.ContainsKey("HistLanc_Proc") Then
 						Return _clause.JoinConditions("HistLanc_Proc")
 					Else
-						Dim e As New Talledex.UAU.DAL.JoinCondition("HistLanc_Proc", _Parc_Proc.Parameters.HistLanc_Proc, "", Talledex.UAU.DAL.WhereParameter.Operand.IsEqual, False, Nothing, "Parc_Proc")
+						Dim e As New Talledex.UAU.DAL.JoinCondition("HistLanc_Proc", _Parc_Proc.Parameters.HistLanc_Proc, "", Talledex.UAU.DAL.WhereParameter.Operand.Equal, False, Nothing, "Parc_Proc")
 						_clause.AddJoinCondition(e)
 						Return e
 					End If
@@ -194,7 +194,7 @@ Partial Public MustInherit Class _Parc_Proc
 					If _clause.JoinConditions.ContainsKey("CategMovFin_Proc") Then
 						Return _clause.JoinConditions("CategMovFin_Proc")
 					Else
-						Dim e As New Talledex.UAU.DAL.JoinCondition("CategMovFin_Proc", _Parc_Proc.Parameters.CategMovFin_Proc, "", Talledex.UAU.DAL.WhereParameter.Operand.IsEqual, False, Nothing, "Parc_Proc")
+						Dim e As New Talledex.UAU.DAL.JoinCondition("CategMovFin_Proc", _Parc_Proc.Parameters.CategMovFin_Proc, "", Talledex.UAU.DAL.WhereParameter.Operand.Equal, False, Nothing, "Parc_Proc")
 						_clause.AddJoinCondition(e)
 						Return e
 					End If
@@ -206,7 +206,7 @@ Partial Public MustInherit Class _Parc_Proc
 					If _clause.JoinConditions.ContainsKey("HistLancPago_Proc") Then
 						Return _clause.JoinConditions("HistLancPago_Proc")
 					Else
-						Dim e As New Talledex.UAU.DAL.JoinCondition("HistLancPago_Proc", _Parc_Proc.Parameters.HistLancPago_Proc, "", Talledex.UAU.DAL.WhereParameter.Operand.IsEqual, False, Nothing, "Parc_Proc")
+						Dim e As New Talledex.UAU.DAL.JoinCondition("HistLancPago_Proc", _Parc_Proc.Parameters.HistLancPago_Proc, "", Talledex.UAU.DAL.WhereParameter.Operand.Equal, False, Nothing, "Parc_Proc")
 						_clause.AddJoinCondition(e)
 						Return e
 					End If
@@ -218,7 +218,7 @@ Partial Public MustInherit Class _Parc_Proc
 					If _clause.JoinConditions.ContainsKey("ConvenioConta_Proc") Then
 						Return _clause.JoinConditions("ConvenioConta_Proc")
 					Else
-						Dim e As New Talledex.UAU.DAL.JoinCondition("ConvenioConta_Proc", _Parc_Proc.Parameters.ConvenioConta_Proc, "", Talledex.UAU.DAL.WhereParameter.Operand.IsEqual, False, Nothing, "Parc_Proc")
+						Dim e As New Talledex.UAU.DAL.JoinCondition("ConvenioConta_Proc", _Parc_Proc.Parameters.ConvenioConta_Proc, "", Talledex.UAU.DAL.WhereParameter.Operand.Equal, False, Nothing, "Parc_Proc")
 						_clause.AddJoinCondition(e)
 						Return e
 					End If
@@ -235,7 +235,7 @@ Partial Public MustInherit Class _Parc_Proc
 					If _clause.JoinConditions.ContainsKey("DataAprovEmissao_proc") Then
 						Return _clause.JoinConditions("DataAprovEmissao_proc")
 					Else
-						Dim e As New Talledex.UAU.DAL.JoinCondition("DataAprovEmissao_proc", _Parc_Proc.Parameters.DataAprovEmissao_proc, "", Talledex.UAU.DAL.WhereParameter.Operand.IsEqual, False, Nothing, "Parc_Proc")
+						Dim e As New Talledex.UAU.DAL.JoinCondition("DataAprovEmissao_proc", _Parc_Proc.Parameters.DataAprovEmissao_proc, "", Talledex.UAU.DAL.WhereParameter.Operand.Equal, False, Nothing, "Parc_Proc")
 						_clause.AddJoinCondition(e)
 						Return e
 					End If
@@ -251,7 +251,7 @@ Partial Public MustInherit Class _Parc_Proc
 					If _clause.JoinConditions.ContainsKey("UsrAprovEmissao_proc") Then
 						Return _clause.JoinConditions("UsrAprovEmissao_proc")
 					Else
-						Dim e As New Talledex.UAU.DAL.JoinCondition("UsrAprovEmissao_proc", _Parc_Proc.Parameters.UsrAprovEmissao_proc, "", Talledex.UAU.DAL.WhereParameter.Operand.IsEqual, False, Nothing, "Parc_Proc")
+						Dim e As New Talledex.UAU.DAL.JoinCondition("UsrAprovEmissao_proc", _Parc_Proc.Parameters.UsrAprovEmissao_proc, "", Talledex.UAU.DAL.WhereParameter.Operand.Equal, False, Nothing, "Parc_Proc")
 						_clause.AddJoinCondition(e)
 						Return e
 					End If
@@ -263,7 +263,7 @@ Partial Public MustInherit Class _Parc_Proc
 					If _clause.JoinConditions.ContainsKey("DataInicioCorrecao_Proc") Then
 						Return _clause.JoinConditions("DataInicioCorrecao_Proc")
 					Else
-						Dim e As New Talledex.UAU.DAL.JoinCondition("DataInicioCorrecao_Proc", _Parc_Proc.Parameters.DataInicioCorrecao_Proc, "", Talledex.UAU.DAL.WhereParameter.Operand.IsEqual, False, Nothing, "Parc_Proc")
+						Dim e As New Talledex.UAU.DAL.JoinCondition("DataInicioCorrecao_Proc", _Parc_Proc.Parameters.DataInicioCorrecao_Proc, "", Talledex.UAU.DAL.WhereParameter.Operand.Equal, False, Nothing, "Parc_Proc")
 						_clause.AddJoinCondition(e)
 						Return e
 					End If
@@ -278,7 +278,7 @@ Partial Public MustInherit Class _Parc_Proc
 					If _clause.JoinConditions.ContainsKey("IndiceReajuste_proc") Then
 						Return _clause.JoinConditions("IndiceReajuste_proc")
 					Else
-						Dim e As New Talledex.UAU.DAL.JoinCondition("IndiceReajuste_proc", _Parc_Proc.Parameters.IndiceReajuste_proc, "", Talledex.UAU.DAL.WhereParameter.Operand.IsEqual, False, Nothing, "Parc_Proc")
+						Dim e As New Talledex.UAU.DAL.JoinCondition("IndiceReajuste_proc", _Parc_Proc.Parameters.IndiceReajuste_proc, "", Talledex.UAU.DAL.WhereParameter.Operand.Equal, False, Nothing, "Parc_Proc")
 						_clause.AddJoinCondition(e)
 						Return e
 					End If
@@ -293,7 +293,7 @@ Partial Public MustInherit Class _Parc_Proc
 					If _clause.JoinConditions.ContainsKey("EnviadoComoRiscoSacado_proc") Then
 						Return _clause.JoinConditions("EnviadoComoRiscoSacado_proc")
 					Else
-						Dim e As New Talledex.UAU.DAL.JoinCondition("EnviadoComoRiscoSacado_proc", _Parc_Proc.Parameters.EnviadoComoRiscoSacado_proc, "", Talledex.UAU.DAL.WhereParameter.Operand.IsEqual, False, Nothing, "Parc_Proc")
+						Dim e As New Talledex.UAU.DAL.JoinCondition("EnviadoComoRiscoSacado_proc", _Parc_Proc.Parameters.EnviadoComoRiscoSacado_proc, "", Talledex.UAU.DAL.WhereParameter.Operand.Equal, False, Nothing, "Parc_Proc")
 						_clause.AddJoinCondition(e)
 						Return e
 					End If
@@ -308,7 +308,7 @@ Partial Public MustInherit Class _Parc_Proc
 					If _clause.JoinConditions.ContainsKey("CodPesNovoBeneficiario_proc") Then
 						Return _clause.JoinConditions("CodPesNovoBeneficiario_proc")
 					Else
-						Dim e As New Talledex.UAU.DAL.JoinCondition("CodPesNovoBeneficiario_proc", _Parc_Proc.Parameters.CodPesNovoBeneficiario_proc, "", Talledex.UAU.DAL.WhereParameter.Operand.IsEqual, False, Nothing, "Parc_Proc")
+						Dim e As New Talledex.UAU.DAL.JoinCondition("CodPesNovoBeneficiario_proc", _Parc_Proc.Parameters.CodPesNovoBeneficiario_proc, "", Talledex.UAU.DAL.WhereParameter.Operand.Equal, False, Nothing, "Parc_Proc")
 						_clause.AddJoinCondition(e)
 						Return e
 					End If
@@ -324,7 +324,7 @@ Partial Public MustInherit Class _Parc_Proc
 					If _clause.JoinConditions.ContainsKey("PixCopiaCola_Proc") Then
 						Return _clause.JoinConditions("PixCopiaCola_Proc")
 					Else
-						Dim e As New Talledex.UAU.DAL.JoinCondition("PixCopiaCola_Proc", _Parc_Proc.Parameters.PixCopiaCola_Proc, "", Talledex.UAU.DAL.WhereParameter.Operand.IsEqual, False, Nothing, "Parc_Proc")
+						Dim e As New Talledex.UAU.DAL.JoinCondition("PixCopiaCola_Proc", _Parc_Proc.Parameters.PixCopiaCola_Proc, "", Talledex.UAU.DAL.WhereParameter.Operand.Equal, False, Nothing, "Parc_Proc")
 						_clause.AddJoinCondition(e)
 						Return e
 					End If
@@ -340,7 +340,7 @@ Partial Public MustInherit Class _Parc_Proc
 					If _clause.JoinConditions.ContainsKey("PixTxid_Proc") Then
 						Return _clause.JoinConditions("PixTxid_Proc")
 					Else
-						Dim e As New Talledex.UAU.DAL.JoinCondition("PixTxid_Proc", _Parc_Proc.Parameters.PixTxid_Proc, "", Talledex.UAU.DAL.WhereParameter.Operand.IsEqual, False, Nothing, "Parc_Proc")
+						Dim e As New Talledex.UAU.DAL.JoinCondition("PixTxid_Proc", _Parc_Proc.Parameters.PixTxid_Proc, "", Talledex.UAU.DAL.WhereParameter.Operand.Equal, False, Nothing, "Parc_Proc")
 						_clause.AddJoinCondition(e)
 						Return e
 					End If

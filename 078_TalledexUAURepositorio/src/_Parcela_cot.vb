@@ -526,7 +526,7 @@ Public MustInherit Class _Parcela_cot
     ''' Fills the current row from an info object. It adds a new row only when nothing is loaded or
     ''' the key is not found.
     ''' </summary>
-    Public Sub AddNew(ByVal objParcela_cotInfo As Parcela_cotInfo)
+    Public Overloads Sub AddNew(ByVal objParcela_cotInfo As Parcela_cotInfo)
         Try
 
             'Validação do Objeto

@@ -1546,7 +1546,7 @@ Public MustInherit Class _ParcelasCriadasNaRenegociacao
     ''' looks for the key. If the key is found, that row is overwritten instead of a duplicate being
     ''' added. With no rows loaded, a new row is always added.
     ''' </summary>
-    Public Sub AddNew(objParcelasCriadasNaRenegociacaoInfo As ParcelasCriadasNaRenegociacaoInfo)
+    Public Overloads Sub AddNew(objParcelasCriadasNaRenegociacaoInfo As ParcelasCriadasNaRenegociacaoInfo)
             Try
                 ValidaDados(objParcelasCriadasNaRenegociacaoInfo)
                 

@@ -1948,7 +1948,7 @@ Public MustInherit Class _ParcelasRelacionadas
     ''' With nothing loaded (RowCount = 0) it always appends. ID_prp is never copied from the
     ''' info, so a new row keeps whatever key the base AddNew gives it.
     ''' </summary>
-    Public Sub AddNew(ByVal objParcelasRelacionadasInfo As ParcelasRelacionadasInfo)
+    Public Overloads Sub AddNew(ByVal objParcelasRelacionadasInfo As ParcelasRelacionadasInfo)
         Try
             ' Validation runs before any row is added or positioned. A rejected info therefore
             ' leaves the loaded rows and the cursor untouched.

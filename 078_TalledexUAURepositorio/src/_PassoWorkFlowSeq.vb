@@ -835,7 +835,7 @@ Public MustInherit Class _PassoWorkFlowSeq
     ''' Validates, then fills either a new row or the loaded row with the same key from the
     ''' given info.
     ''' </summary>
-    Public Sub AddNew(ByVal objPassoWorkFlowSeqInfo As PassoWorkFlowSeqInfo)
+    Public Overloads Sub AddNew(ByVal objPassoWorkFlowSeqInfo As PassoWorkFlowSeqInfo)
         Try
             Me.ValidaDados(objPassoWorkFlowSeqInfo)
 

@@ -415,7 +415,7 @@ Public MustInherit Class _PassoWorkflowPendRespostas
 #End Region
 #Region "Inclusão"
 
-    Public Sub AddNew(ByVal objPassoWorkflowPendRespostasInfo As PassoWorkflowPendRespostasInfo)
+    Public Overloads Sub AddNew(ByVal objPassoWorkflowPendRespostasInfo As PassoWorkflowPendRespostasInfo)
         Try
 
             ValidaDados(objPassoWorkflowPendRespostasInfo)

@@ -508,7 +508,7 @@ Public MustInherit Class _PassoWorkflowRespostas
     ''' Validation runs first, so an Info missing DataCad_pwr or UsrCad_pwr leaves the loaded
     ''' rows untouched.
     ''' </summary>
-    Public Sub AddNew(ByVal objPassoWorkflowRespostasInfo As PassoWorkflowRespostasInfo)
+    Public Overloads Sub AddNew(ByVal objPassoWorkflowRespostasInfo As PassoWorkflowRespostasInfo)
         Try
             ValidaDados(objPassoWorkflowRespostasInfo)
 

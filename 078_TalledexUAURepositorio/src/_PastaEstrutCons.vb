@@ -792,7 +792,7 @@ End Property
        End Try
    End Sub
    
-   Public Sub AddNew(objPastaEstrutConsInfo As PastaEstrutConsInfo)
+   Public Overloads Sub AddNew(objPastaEstrutConsInfo As PastaEstrutConsInfo)
        Try
            ' Validation runs before any row is chosen, so invalid input adds or writes nothing.
            Me.ValidaDados(objPastaEstrutConsInfo)

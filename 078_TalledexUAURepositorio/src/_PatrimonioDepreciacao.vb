@@ -2141,7 +2141,7 @@ Private _joins As JoinsProxy = Nothing
     ''' Fills the current row from the info object, either reusing a loaded row with the same
     ''' key or adding a new one. Nothing is written to the database here.
     ''' </summary>
-    Public Sub AddNew(ByVal objPatrimonioDepreciacaoInfo As PatrimonioDepreciacaoInfo)
+    Public Overloads Sub AddNew(ByVal objPatrimonioDepreciacaoInfo As PatrimonioDepreciacaoInfo)
         Try
             Me.ValidaDados(objPatrimonioDepreciacaoInfo)
 

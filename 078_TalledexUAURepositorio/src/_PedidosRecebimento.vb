@@ -2459,7 +2459,7 @@ Public MustInherit Class _PedidosRecebimento
         ''' </summary>
         Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, _
                                     ByVal ColumnParameter As UAUADODB.Parameter, _
-                                    Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Eq) As JoinCondition
+                                    Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition
 
             Dim ColumnToJoin As String
             If FromJoinClause Is Nothing Then

@@ -1140,7 +1140,7 @@ Public MustInherit Class _PendenTemp
 	''' Validation runs before any row is added or changed, so a missing field leaves the loaded
 	''' rows untouched.
 	''' </summary>
-	Public Sub AddNew(objPendenTempInfo As PendenTempInfo)
+	Public Overloads Sub AddNew(objPendenTempInfo As PendenTempInfo)
 		Try
 			ValidaDados(objPendenTempInfo)
 			' With no rows loaded, a new row is always added. Otherwise a row whose key is already

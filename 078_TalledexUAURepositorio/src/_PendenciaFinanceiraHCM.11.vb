@@ -30,7 +30,7 @@ Partial Public MustInherit Class _PendenciaFinanceiraHCM
                         ' empty third argument, the And_ operand, False, Nothing and the
                         ' string "PendenciaFinanceiraHCM". Two conditions from this wrapper
                         ' differ only in column at creation.
-                        Dim joinCond As JoinCondition = New JoinCondition("ObsTit_pfh", Parameters.ObsTit_pfh, String.Empty, WhereParameter.Operand.And_, False, Nothing, "PendenciaFinanceiraHCM")
+                        Dim joinCond As JoinCondition = New JoinCondition("ObsTit_pfh", Parameters.ObsTit_pfh, String.Empty, WhereParameter.Operand.Equal, False, Nothing, "PendenciaFinanceiraHCM")
                         ' Registration happens before the condition is returned. A caller that
                         ' only reads the property, and never uses the result, still leaves the
                         ' condition on the clause.
@@ -45,7 +45,7 @@ Partial Public MustInherit Class _PendenciaFinanceiraHCM
                     If Me._clause.JoinConditions.ContainsKey("StsOpr_pfh") Then
                         Return Me._clause.JoinConditions.Item("StsOpr_pfh")
                     Else
-                        Dim joinCond As JoinCondition = New JoinCondition("StsOpr_pfh", Parameters.StsOpr_pfh, String.Empty, WhereParameter.Operand.And_, False, Nothing, "PendenciaFinanceiraHCM")
+                        Dim joinCond As JoinCondition = New JoinCondition("StsOpr_pfh", Parameters.StsOpr_pfh, String.Empty, WhereParameter.Operand.Equal, False, Nothing, "PendenciaFinanceiraHCM")
                         Me._clause.AddJoinCondition(joinCond)
                         Return joinCond
                     End If
@@ -57,7 +57,7 @@ Partial Public MustInherit Class _PendenciaFinanceiraHCM
                     If Me._clause.JoinConditions.ContainsKey("TipAgr_pfh") Then
                         Return Me._clause.JoinConditions.Item("TipAgr_pfh")
                     Else
-                        Dim joinCond As JoinCondition = New JoinCondition("TipAgr_pfh", Parameters.TipAgr_pfh, String.Empty, WhereParameter.Operand.And_, False, Nothing, "PendenciaFinanceiraHCM")
+                        Dim joinCond As JoinCondition = New JoinCondition("TipAgr_pfh", Parameters.TipAgr_pfh, String.Empty, WhereParameter.Operand.Equal, False, Nothing, "PendenciaFinanceiraHCM")
                         Me._clause.AddJoinCondition(joinCond)
                         Return joinCond
                     End If
@@ -69,7 +69,7 @@ Partial Public MustInherit Class _PendenciaFinanceiraHCM
                     If Me._clause.JoinConditions.ContainsKey("CodRed_pfh") Then
                         Return Me._clause.JoinConditions.Item("CodRed_pfh")
                     Else
-                        Dim joinCond As JoinCondition = New JoinCondition("CodRed_pfh", Parameters.CodRed_pfh, String.Empty, WhereParameter.Operand.And_, False, Nothing, "PendenciaFinanceiraHCM")
+                        Dim joinCond As JoinCondition = New JoinCondition("CodRed_pfh", Parameters.CodRed_pfh, String.Empty, WhereParameter.Operand.Equal, False, Nothing, "PendenciaFinanceiraHCM")
                         Me._clause.AddJoinCondition(joinCond)
                         Return joinCond
                     End If
@@ -81,7 +81,7 @@ Partial Public MustInherit Class _PendenciaFinanceiraHCM
                     If Me._clause.JoinConditions.ContainsKey("CtaFin_pfh") Then
                         Return Me._clause.JoinConditions.Item("CtaFin_pfh")
                     Else
-                        Dim joinCond As JoinCondition = New JoinCondition("CtaFin_pfh", Parameters.CtaFin_pfh, String.Empty, WhereParameter.Operand.And_, False, Nothing, "PendenciaFinanceiraHCM")
+                        Dim joinCond As JoinCondition = New JoinCondition("CtaFin_pfh", Parameters.CtaFin_pfh, String.Empty, WhereParameter.Operand.Equal, False, Nothing, "PendenciaFinanceiraHCM")
                         Me._clause.AddJoinCondition(joinCond)
                         Return joinCond
                     End If
@@ -93,7 +93,7 @@ Partial Public MustInherit Class _PendenciaFinanceiraHCM
                     If Me._clause.JoinConditions.ContainsKey("CodNtg_pfh") Then
                         Return Me._clause.JoinConditions.Item("CodNtg_pfh")
                     Else
-                        Dim joinCond As JoinCondition = New JoinCondition("CodNtg_pfh", Parameters.CodNtg_pfh, String.Empty, WhereParameter.Operand.And_, False, Nothing, "PendenciaFinanceiraHCM")
+                        Dim joinCond As JoinCondition = New JoinCondition("CodNtg_pfh", Parameters.CodNtg_pfh, String.Empty, WhereParameter.Operand.Equal, False, Nothing, "PendenciaFinanceiraHCM")
                         Me._clause.AddJoinCondition(joinCond)
                         Return joinCond
                     End If
@@ -105,7 +105,7 @@ Partial Public MustInherit Class _PendenciaFinanceiraHCM
                     If Me._clause.JoinConditions.ContainsKey("CodCcu_pfh") Then
                         Return Me._clause.JoinConditions.Item("CodCcu_pfh")
                     Else
-                        Dim joinCond As JoinCondition = New JoinCondition("CodCcu_pfh", Parameters.CodCcu_pfh, String.Empty, WhereParameter.Operand.And_, False, Nothing, "PendenciaFinanceiraHCM")
+                        Dim joinCond As JoinCondition = New JoinCondition("CodCcu_pfh", Parameters.CodCcu_pfh, String.Empty, WhereParameter.Operand.Equal, False, Nothing, "PendenciaFinanceiraHCM")
                         Me._clause.AddJoinCondition(joinCond)
                         Return joinCond
                     End If
@@ -117,7 +117,7 @@ Partial Public MustInherit Class _PendenciaFinanceiraHCM
                     If Me._clause.JoinConditions.ContainsKey("CodRat_pfh") Then
                         Return Me._clause.JoinConditions.Item("CodRat_pfh")
                     Else
-                        Dim joinCond As JoinCondition = New JoinCondition("CodRat_pfh", Parameters.CodRat_pfh, String.Empty, WhereParameter.Operand.And_, False, Nothing, "PendenciaFinanceiraHCM")
+                        Dim joinCond As JoinCondition = New JoinCondition("CodRat_pfh", Parameters.CodRat_pfh, String.Empty, WhereParameter.Operand.Equal, False, Nothing, "PendenciaFinanceiraHCM")
                         Me._clause.AddJoinCondition(joinCond)
                         Return joinCond
                     End If
@@ -129,7 +129,7 @@ Partial Public MustInherit Class _PendenciaFinanceiraHCM
                     If Me._clause.JoinConditions.ContainsKey("OriGps_pfh") Then
                         Return Me._clause.JoinConditions.Item("OriGps_pfh")
                     Else
-                        Dim joinCond As JoinCondition = New JoinCondition("OriGps_pfh", Parameters.OriGps_pfh, String.Empty, WhereParameter.Operand.And_, False, Nothing, "PendenciaFinanceiraHCM")
+                        Dim joinCond As JoinCondition = New JoinCondition("OriGps_pfh", Parameters.OriGps_pfh, String.Empty, WhereParameter.Operand.Equal, False, Nothing, "PendenciaFinanceiraHCM")
                         Me._clause.AddJoinCondition(joinCond)
                         Return joinCond
                     End If
@@ -141,7 +141,7 @@ Partial Public MustInherit Class _PendenciaFinanceiraHCM
                     If Me._clause.JoinConditions.ContainsKey("CodOem_pfh") Then
                         Return Me._clause.JoinConditions.Item("CodOem_pfh")
                     Else
-                        Dim joinCond As JoinCondition = New JoinCondition("CodOem_pfh", Parameters.CodOem_pfh, String.Empty, WhereParameter.Operand.And_, False, Nothing, "PendenciaFinanceiraHCM")
+                        Dim joinCond As JoinCondition = New JoinCondition("CodOem_pfh", Parameters.CodOem_pfh, String.Empty, WhereParameter.Operand.Equal, False, Nothing, "PendenciaFinanceiraHCM")
                         Me._clause.AddJoinCondition(joinCond)
                         Return joinCond
                     End If
@@ -153,7 +153,7 @@ Partial Public MustInherit Class _PendenciaFinanceiraHCM
                     If Me._clause.JoinConditions.ContainsKey("DatEnt_pfh") Then
                         Return Me._clause.JoinConditions.Item("DatEnt_pfh")
                     Else
-                        Dim joinCond As JoinCondition = New JoinCondition("DatEnt_pfh", Parameters.DatEnt_pfh, String.Empty, WhereParameter.Operand.And_, False, Nothing, "PendenciaFinanceiraHCM")
+                        Dim joinCond As JoinCondition = New JoinCondition("DatEnt_pfh", Parameters.DatEnt_pfh, String.Empty, WhereParameter.Operand.Equal, False, Nothing, "PendenciaFinanceiraHCM")
                         Me._clause.AddJoinCondition(joinCond)
                         Return joinCond
                     End If
@@ -165,7 +165,7 @@ Partial Public MustInherit Class _PendenciaFinanceiraHCM
                     If Me._clause.JoinConditions.ContainsKey("DatEmi_pfh") Then
                         Return Me._clause.JoinConditions.Item("DatEmi_pfh")
                     Else
-                        Dim joinCond As JoinCondition = New JoinCondition("DatEmi_pfh", Parameters.DatEmi_pfh, String.Empty, WhereParameter.Operand.And_, False, Nothing, "PendenciaFinanceiraHCM")
+                        Dim joinCond As JoinCondition = New JoinCondition("DatEmi_pfh", Parameters.DatEmi_pfh, String.Empty, WhereParameter.Operand.Equal, False, Nothing, "PendenciaFinanceiraHCM")
                         Me._clause.AddJoinCondition(joinCond)
                         Return joinCond
                     End If
@@ -177,7 +177,7 @@ Partial Public MustInherit Class _PendenciaFinanceiraHCM
                     If Me._clause.JoinConditions.ContainsKey("ModPag_pfh") Then
                         Return Me._clause.JoinConditions.Item("ModPag_pfh")
                     Else
-                        Dim joinCond As JoinCondition = New JoinCondition("ModPag_pfh", Parameters.ModPag_pfh, String.Empty, WhereParameter.Operand.And_, False, Nothing, "PendenciaFinanceiraHCM")
+                        Dim joinCond As JoinCondition = New JoinCondition("ModPag_pfh", Parameters.ModPag_pfh, String.Empty, WhereParameter.Operand.Equal, False, Nothing, "PendenciaFinanceiraHCM")
                         Me._clause.AddJoinCondition(joinCond)
                         Return joinCond
                     End If
@@ -189,7 +189,7 @@ Partial Public MustInherit Class _PendenciaFinanceiraHCM
                     If Me._clause.JoinConditions.ContainsKey("FilSap_pfh") Then
                         Return Me._clause.JoinConditions.Item("FilSap_pfh")
                     Else
-                        Dim joinCond As JoinCondition = New JoinCondition("FilSap_pfh", Parameters.FilSap_pfh, String.Empty, WhereParameter.Operand.And_, False, Nothing, "PendenciaFinanceiraHCM")
+                        Dim joinCond As JoinCondition = New JoinCondition("FilSap_pfh", Parameters.FilSap_pfh, String.Empty, WhereParameter.Operand.Equal, False, Nothing, "PendenciaFinanceiraHCM")
                         Me._clause.AddJoinCondition(joinCond)
                         Return joinCond
                     End If
@@ -201,7 +201,7 @@ Partial Public MustInherit Class _PendenciaFinanceiraHCM
                     If Me._clause.JoinConditions.ContainsKey("GruCon_pfh") Then
                         Return Me._clause.JoinConditions.Item("GruCon_pfh")
                     Else
-                        Dim joinCond As JoinCondition = New JoinCondition("GruCon_pfh", Parameters.GruCon_pfh, String.Empty, WhereParameter.Operand.And_, False, Nothing, "PendenciaFinanceiraHCM")
+                        Dim joinCond As JoinCondition = New JoinCondition("GruCon_pfh", Parameters.GruCon_pfh, String.Empty, WhereParameter.Operand.Equal, False, Nothing, "PendenciaFinanceiraHCM")
                         Me._clause.AddJoinCondition(joinCond)
                         Return joinCond
                     End If
@@ -213,7 +213,7 @@ Partial Public MustInherit Class _PendenciaFinanceiraHCM
                     If Me._clause.JoinConditions.ContainsKey("CodRec_pfh") Then
                         Return Me._clause.JoinConditions.Item("CodRec_pfh")
                     Else
-                        Dim joinCond As JoinCondition = New JoinCondition("CodRec_pfh", Parameters.CodRec_pfh, String.Empty, WhereParameter.Operand.And_, False, Nothing, "PendenciaFinanceiraHCM")
+                        Dim joinCond As JoinCondition = New JoinCondition("CodRec_pfh", Parameters.CodRec_pfh, String.Empty, WhereParameter.Operand.Equal, False, Nothing, "PendenciaFinanceiraHCM")
                         Me._clause.AddJoinCondition(joinCond)
                         Return joinCond
                     End If
@@ -225,7 +225,7 @@ Partial Public MustInherit Class _PendenciaFinanceiraHCM
                     If Me._clause.JoinConditions.ContainsKey("TitTer_pfh") Then
                         Return Me._clause.JoinConditions.Item("TitTer_pfh")
                     Else
-                        Dim joinCond As JoinCondition = New JoinCondition("TitTer_pfh", Parameters.TitTer_pfh, String.Empty, WhereParameter.Operand.And_, False, Nothing, "PendenciaFinanceiraHCM")
+                        Dim joinCond As JoinCondition = New JoinCondition("TitTer_pfh", Parameters.TitTer_pfh, String.Empty, WhereParameter.Operand.Equal, False, Nothing, "PendenciaFinanceiraHCM")
                         Me._clause.AddJoinCondition(joinCond)
                         Return joinCond
                     End If
@@ -237,7 +237,7 @@ Partial Public MustInherit Class _PendenciaFinanceiraHCM
                     If Me._clause.JoinConditions.ContainsKey("CodUsu_pfh") Then
                         Return Me._clause.JoinConditions.Item("CodUsu_pfh")
                     Else
-                        Dim joinCond As JoinCondition = New JoinCondition("CodUsu_pfh", Parameters.CodUsu_pfh, String.Empty, WhereParameter.Operand.And_, False, Nothing, "PendenciaFinanceiraHCM")
+                        Dim joinCond As JoinCondition = New JoinCondition("CodUsu_pfh", Parameters.CodUsu_pfh, String.Empty, WhereParameter.Operand.Equal, False, Nothing, "PendenciaFinanceiraHCM")
                         Me._clause.AddJoinCondition(joinCond)
                         Return joinCond
                     End If
@@ -249,7 +249,7 @@ Partial Public MustInherit Class _PendenciaFinanceiraHCM
                     If Me._clause.JoinConditions.ContainsKey("CodBan_pfh") Then
                         Return Me._clause.JoinConditions.Item("CodBan_pfh")
                     Else
-                        Dim joinCond As JoinCondition = New JoinCondition("CodBan_pfh", Parameters.CodBan_pfh, String.Empty, WhereParameter.Operand.And_, False, Nothing, "PendenciaFinanceiraHCM")
+                        Dim joinCond As JoinCondition = New JoinCondition("CodBan_pfh", Parameters.CodBan_pfh, String.Empty, WhereParameter.Operand.Equal, False, Nothing, "PendenciaFinanceiraHCM")
                         Me._clause.AddJoinCondition(joinCond)
                         Return joinCond
                     End If
@@ -261,7 +261,7 @@ Partial Public MustInherit Class _PendenciaFinanceiraHCM
                     If Me._clause.JoinConditions.ContainsKey("CodAge_pfh") Then
                         Return Me._clause.JoinConditions.Item("CodAge_pfh")
                     Else
-                        Dim joinCond As JoinCondition = New JoinCondition("CodAge_pfh", Parameters.CodAge_pfh, String.Empty, WhereParameter.Operand.And_, False, Nothing, "PendenciaFinanceiraHCM")
+                        Dim joinCond As JoinCondition = New JoinCondition("CodAge_pfh", Parameters.CodAge_pfh, String.Empty, WhereParameter.Operand.Equal, False, Nothing, "PendenciaFinanceiraHCM")
                         Me._clause.AddJoinCondition(joinCond)
                         Return joinCond
                     End If
@@ -273,7 +273,7 @@ Partial Public MustInherit Class _PendenciaFinanceiraHCM
                     If Me._clause.JoinConditions.ContainsKey("NumTit_pfh") Then
                         Return Me._clause.JoinConditions.Item("NumTit_pfh")
                     Else
-                        Dim joinCond As JoinCondition = New JoinCondition("NumTit_pfh", Parameters.NumTit_pfh, String.Empty, WhereParameter.Operand.And_, False, Nothing, "PendenciaFinanceiraHCM")
+                        Dim joinCond As JoinCondition = New JoinCondition("NumTit_pfh", Parameters.NumTit_pfh, String.Empty, WhereParameter.Operand.Equal, False, Nothing, "PendenciaFinanceiraHCM")
                         Me._clause.AddJoinCondition(joinCond)
                         Return joinCond
                     End If
@@ -285,7 +285,7 @@ Partial Public MustInherit Class _PendenciaFinanceiraHCM
                     If Me._clause.JoinConditions.ContainsKey("IdProc_pfh") Then
                         Return Me._clause.JoinConditions.Item("IdProc_pfh")
                     Else
-                        Dim joinCond As JoinCondition = New JoinCondition("IdProc_pfh", Parameters.IdProc_pfh, String.Empty, WhereParameter.Operand.And_, False, Nothing, "PendenciaFinanceiraHCM")
+                        Dim joinCond As JoinCondition = New JoinCondition("IdProc_pfh", Parameters.IdProc_pfh, String.Empty, WhereParameter.Operand.Equal, False, Nothing, "PendenciaFinanceiraHCM")
                         Me._clause.AddJoinCondition(joinCond)
                         Return joinCond
                     End If
@@ -297,7 +297,7 @@ Partial Public MustInherit Class _PendenciaFinanceiraHCM
                     If Me._clause.JoinConditions.ContainsKey("TipOpe_pfh") Then
                         Return Me._clause.JoinConditions.Item("TipOpe_pfh")
                     Else
-                        Dim joinCond As JoinCondition = New JoinCondition("TipOpe_pfh", Parameters.TipOpe_pfh, String.Empty, WhereParameter.Operand.And_, False, Nothing, "PendenciaFinanceiraHCM")
+                        Dim joinCond As JoinCondition = New JoinCondition("TipOpe_pfh", Parameters.TipOpe_pfh, String.Empty, WhereParameter.Operand.Equal, False, Nothing, "PendenciaFinanceiraHCM")
                         Me._clause.AddJoinCondition(joinCond)
                         Return joinCond
                     End If
@@ -309,7 +309,7 @@ Partial Public MustInherit Class _PendenciaFinanceiraHCM
                     If Me._clause.JoinConditions.ContainsKey("UsrCad_pfh") Then
                         Return Me._clause.JoinConditions.Item("UsrCad_pfh")
                     Else
-                        Dim joinCond As JoinCondition = New JoinCondition("UsrCad_pfh", Parameters.UsrCad_pfh, String.Empty, WhereParameter.Operand.And_, False, Nothing, "PendenciaFinanceiraHCM")
+                        Dim joinCond As JoinCondition = New JoinCondition("UsrCad_pfh", Parameters.UsrCad_pfh, String.Empty, WhereParameter.Operand.Equal, False, Nothing, "PendenciaFinanceiraHCM")
                         Me._clause.AddJoinCondition(joinCond)
                         Return joinCond
                     End If
@@ -321,7 +321,7 @@ Partial Public MustInherit Class _PendenciaFinanceiraHCM
                     If Me._clause.JoinConditions.ContainsKey("DtCad_pfh") Then
                         Return Me._clause.JoinConditions.Item("DtCad_pfh")
                     Else
-                        Dim joinCond As JoinCondition = New JoinCondition("DtCad_pfh", Parameters.DtCad_pfh, String.Empty, WhereParameter.Operand.And_, False, Nothing, "PendenciaFinanceiraHCM")
+                        Dim joinCond As JoinCondition = New JoinCondition("DtCad_pfh", Parameters.DtCad_pfh, String.Empty, WhereParameter.Operand.Equal, False, Nothing, "PendenciaFinanceiraHCM")
                         Me._clause.AddJoinCondition(joinCond)
                         Return joinCond
                     End If
@@ -333,7 +333,7 @@ Partial Public MustInherit Class _PendenciaFinanceiraHCM
                     If Me._clause.JoinConditions.ContainsKey("Status_pfh") Then
                         Return Me._clause.JoinConditions.Item("Status_pfh")
                     Else
-                        Dim joinCond As JoinCondition = New JoinCondition("Status_pfh", Parameters.Status_pfh, String.Empty, WhereParameter.Operand.And_, False, Nothing, "PendenciaFinanceiraHCM")
+                        Dim joinCond As JoinCondition = New JoinCondition("Status_pfh", Parameters.Status_pfh, String.Empty, WhereParameter.Operand.Equal, False, Nothing, "PendenciaFinanceiraHCM")
                         Me._clause.AddJoinCondition(joinCond)
                         Return joinCond
                     End If
@@ -345,7 +345,7 @@ Partial Public MustInherit Class _PendenciaFinanceiraHCM
                     If Me._clause.JoinConditions.ContainsKey("LogErros_pfh") Then
                         Return Me._clause.JoinConditions.Item("LogErros_pfh")
                     Else
-                        Dim joinCond As JoinCondition = New JoinCondition("LogErros_pfh", Parameters.LogErros_pfh, String.Empty, WhereParameter.Operand.And_, False, Nothing, "PendenciaFinanceiraHCM")
+                        Dim joinCond As JoinCondition = New JoinCondition("LogErros_pfh", Parameters.LogErros_pfh, String.Empty, WhereParameter.Operand.Equal, False, Nothing, "PendenciaFinanceiraHCM")
                         Me._clause.AddJoinCondition(joinCond)
                         Return joinCond
                     End If
@@ -357,7 +357,7 @@ Partial Public MustInherit Class _PendenciaFinanceiraHCM
                     If Me._clause.JoinConditions.ContainsKey("Anexos_pfh") Then
                         Return Me._clause.JoinConditions.Item("Anexos_pfh")
                     Else
-                        Dim joinCond As JoinCondition = New JoinCondition("Anexos_pfh", Parameters.Anexos_pfh, String.Empty, WhereParameter.Operand.And_, False, Nothing, "PendenciaFinanceiraHCM")
+                        Dim joinCond As JoinCondition = New JoinCondition("Anexos_pfh", Parameters.Anexos_pfh, String.Empty, WhereParameter.Operand.Equal, False, Nothing, "PendenciaFinanceiraHCM")
                         Me._clause.AddJoinCondition(joinCond)
                         Return joinCond
                     End If
@@ -369,7 +369,7 @@ Partial Public MustInherit Class _PendenciaFinanceiraHCM
                     If Me._clause.JoinConditions.ContainsKey("Empresa_pfh") Then
                         Return Me._clause.JoinConditions.Item("Empresa_pfh")
                     Else
-                        Dim joinCond As JoinCondition = New JoinCondition("Empresa_pfh", Parameters.Empresa_pfh, String.Empty, WhereParameter.Operand.And_, False, Nothing, "PendenciaFinanceiraHCM")
+                        Dim joinCond As JoinCondition = New JoinCondition("Empresa_pfh", Parameters.Empresa_pfh, String.Empty, WhereParameter.Operand.Equal, False, Nothing, "PendenciaFinanceiraHCM")
                         Me._clause.AddJoinCondition(joinCond)
                         Return joinCond
                     End If
@@ -381,7 +381,7 @@ Partial Public MustInherit Class _PendenciaFinanceiraHCM
                     If Me._clause.JoinConditions.ContainsKey("FilialHCM_pfh") Then
                         Return Me._clause.JoinConditions.Item("FilialHCM_pfh")
                     Else
-                        Dim joinCond As JoinCondition = New JoinCondition("FilialHCM_pfh", Parameters.FilialHCM_pfh, String.Empty, WhereParameter.Operand.And_, False, Nothing, "PendenciaFinanceiraHCM")
+                        Dim joinCond As JoinCondition = New JoinCondition("FilialHCM_pfh", Parameters.FilialHCM_pfh, String.Empty, WhereParameter.Operand.Equal, False, Nothing, "PendenciaFinanceiraHCM")
                         Me._clause.AddJoinCondition(joinCond)
                         Return joinCond
                     End If
@@ -398,7 +398,7 @@ Partial Public MustInherit Class _PendenciaFinanceiraHCM
                     If Me._clause.JoinConditions.ContainsKey("StatusTituloHCM_pfh") Then
                         Return Me._clause.JoinConditions.Item("StatusTituloHCM_pfh")
                     Else
-                        Dim joinCond As JoinCondition = New JoinCondition("StatusTituloHCM_pfh", Parameters.StatusTituloHCM_pfh, String.Empty, WhereParameter.Operand.And_, False, Nothing, "PendenciaFinanceiraHCM")
+                        Dim joinCond As JoinCondition = New JoinCondition("StatusTituloHCM_pfh", Parameters.StatusTituloHCM_pfh, String.Empty, WhereParameter.Operand.Equal, False, Nothing, "PendenciaFinanceiraHCM")
                         Me._clause.AddJoinCondition(joinCond)
                         Return joinCond
                     End If

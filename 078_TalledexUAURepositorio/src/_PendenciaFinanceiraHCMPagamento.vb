@@ -2088,7 +2088,7 @@ Public MustInherit Class _PendenciaFinanceiraHCMPagamento
 		End Try
 	End Sub
 	'Insere se os dados no existe
-	Public Sub AddNew(objPendenciaFinanceiraHCMPagamentoInfo As PendenciaFinanceiraHCMPagamentoInfo)
+	Public Overloads Sub AddNew(objPendenciaFinanceiraHCMPagamentoInfo As PendenciaFinanceiraHCMPagamentoInfo)
 		Try
 			'Valida os dados
 			ValidaDados(objPendenciaFinanceiraHCMPagamentoInfo)

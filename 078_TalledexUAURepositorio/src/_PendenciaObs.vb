@@ -1607,7 +1607,7 @@ Public MustInherit Class _PendenciaObs
 		''' de junção que reflete a tabela corrente para a tabela que será incorporada á
 		''' Query atual.
 		''' </returns>
-		Public Function AddJoinCondition(FromJoinClause as _PendenciaObs.JoinClause, ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand as WhereParameter.Operand = WhereParameter.Operand.EqualTo) As JoinCondition
+		Public Function AddJoinCondition(FromJoinClause as _PendenciaObs.JoinClause, ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand as WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition
 
 		Dim ParentColumnName As String
 		' Without a source clause the column name stays bare. With a source clause it is qualified

@@ -1126,7 +1126,7 @@ End If
 	''' empty or the key is not found; otherwise the row the search landed on is overwritten with
 	''' the info's values.
 	''' </summary>
-	Public Sub AddNew(ByVal objPeriodoSetInfo as PeriodoSetInfo)
+	Public Overloads Sub AddNew(ByVal objPeriodoSetInfo as PeriodoSetInfo)
 		Try
 			' Validation runs first, so invalid input throws before any row is added or changed.
 			ValidaDados(objPeriodoSetInfo)

@@ -1165,7 +1165,7 @@ Public MustInherit Class _PermAcessoEstrutCons
 #Region "Métodos de uso geral estático"
 
 
-    Public Sub AddNew(ByVal objPermAcessoEstrutConsInfo As PermAcessoEstrutConsInfo)
+    Public Overloads Sub AddNew(ByVal objPermAcessoEstrutConsInfo As PermAcessoEstrutConsInfo)
         Try
             ' Validation runs before any row is added, so a rejected info object leaves the rowset
             ' unchanged.

@@ -2957,7 +2957,7 @@ Public MustInherit Class _PesConj
 	''' row. Calling this twice with the same Cod_pc therefore leaves one row in memory, not
 	''' two.
 	''' </summary>
-	Public Sub AddNew(ByVal objPesConjInfo As PesConjInfo)
+	Public Overloads Sub AddNew(ByVal objPesConjInfo As PesConjInfo)
 		Try
 			Me.ValidaDados(objPesConjInfo)
 

@@ -1168,7 +1168,7 @@ Public MustInherit Class _PesTel
     ''' Validation runs before any row is added or changed, so missing required values leave the
     ''' recordset untouched.
     ''' </summary>
-    Public Sub AddNew(ByVal objPesTelInfo As PesTelInfo)
+    Public Overloads Sub AddNew(ByVal objPesTelInfo As PesTelInfo)
         
         Try
              

@@ -2732,7 +2732,7 @@ Public MustInherit Class _PixParametroCob
 	''' <summary>
 	''' Prepara novo registro para ser inserido ou alterado
 	''' </summary>
-	Public Sub AddNew(ByVal objPixParametroCobInfo As PixParametroCobInfo)
+	Public Overloads Sub AddNew(ByVal objPixParametroCobInfo As PixParametroCobInfo)
 		Try
 			' Validation runs before any row is added or located, so an info with Conta_Ppc
 			' Nothing leaves the loaded rows unchanged.

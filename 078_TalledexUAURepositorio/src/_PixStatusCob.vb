@@ -864,7 +864,7 @@ Public MustInherit Class _PixStatusCob
            End Try
        End Sub
 
-       Public Sub AddNew(ByVal objPixStatusCobInfo As PixStatusCobInfo)
+       Public Overloads Sub AddNew(ByVal objPixStatusCobInfo As PixStatusCobInfo)
            Try
                ValidaDados(objPixStatusCobInfo)
 

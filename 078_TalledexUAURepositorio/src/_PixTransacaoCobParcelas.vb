@@ -645,7 +645,7 @@ Public MustInherit Class _PixTransacaoCobParcelas
 		End Try
 	End Sub
 
-	Public Sub AddNew(objPixTransacaoCobParcelasInfo As PixTransacaoCobParcelasInfo)
+	Public Overloads Sub AddNew(objPixTransacaoCobParcelasInfo As PixTransacaoCobParcelasInfo)
 		Try
 			ValidaDados(objPixTransacaoCobParcelasInfo)
 

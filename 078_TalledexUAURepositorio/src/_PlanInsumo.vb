@@ -1640,7 +1640,7 @@ Public MustInherit Class _PlanInsumo
     ''' Validation runs before any row is added or moved. On invalid input the exception leaves
     ''' the recordset as it was.
     ''' </summary>
-    Public Sub AddNew(objPlanInsumoInfo As PlanInsumoInfo)
+    Public Overloads Sub AddNew(objPlanInsumoInfo As PlanInsumoInfo)
         Try
             ValidaDados(objPlanInsumoInfo)
 

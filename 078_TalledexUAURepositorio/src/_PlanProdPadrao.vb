@@ -2537,7 +2537,7 @@ Private Class MyFields
     ''' so this works as add-or-update on the loaded rows. Num_ppl is never copied, because the
     ''' database assigns it.
     ''' </summary>
-    Public Sub AddNew(ByVal objPlanProdPadraoInfo As PlanProdPadraoInfo)
+    Public Overloads Sub AddNew(ByVal objPlanProdPadraoInfo As PlanProdPadraoInfo)
         Try
             ValidaDados(objPlanProdPadraoInfo)
             

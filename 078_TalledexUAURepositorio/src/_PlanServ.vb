@@ -1302,7 +1302,7 @@ Public MustInherit Class _PlanServ
 
     End Sub
 
-    Public Sub AddNew(ByVal objPlanServInfo As PlanServInfo)
+    Public Overloads Sub AddNew(ByVal objPlanServInfo As PlanServInfo)
         Try
             ValidaDados(objPlanServInfo)
             ' On an empty set there is nothing to match, so a new row is appended at once.

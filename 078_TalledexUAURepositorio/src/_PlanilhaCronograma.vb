@@ -1319,7 +1319,7 @@ Public MustInherit Class _PlanilhaCronograma
 #End Region
 
 #Region " Add New de acordo com a PK "
-	Public Sub AddNew(ByVal objPlanilhaCronogramaInfo as PlanilhaCronogramaInfo)
+	Public Overloads Sub AddNew(ByVal objPlanilhaCronogramaInfo as PlanilhaCronogramaInfo)
         Try
 	        ' Validation runs before any row is added or changed. A missing field throws and
 	        ' leaves the loaded rows untouched.

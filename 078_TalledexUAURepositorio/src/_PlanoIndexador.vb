@@ -1123,7 +1123,7 @@ Public MustInherit Class _PlanoIndexador
 	''' </summary>
 	''' <param name="objPlanoIndexadorInfo">Instância de Info com todos os campos da PK preenchidos.</param>
 	''' <remarks></remarks>
-	Public Sub AddNew(objPlanoIndexadorInfo As PlanoIndexadorInfo)
+	Public Overloads Sub AddNew(objPlanoIndexadorInfo As PlanoIndexadorInfo)
 		Try
 			ValidaDados(objPlanoIndexadorInfo)
 			'Tenta carregar registro na coleção do BD caso não exista cria um novo.

@@ -525,7 +525,7 @@ Public MustInherit Class _PlanoSaude
         ''' The condition dictionary is keyed by column text, so asking twice for the same
         ''' column returns the existing JoinCondition instead of adding a second one.
         ''' </summary>
-        Public Function AddJoinCondition(FromJoinClause As JoinClause, ColumnParameter As UAUADODB.Parameter, Optional Operand As WhereParameter.Operand = WhereParameter.Operand.Nada) As JoinCondition
+        Public Function AddJoinCondition(FromJoinClause As JoinClause, ColumnParameter As UAUADODB.Parameter, Optional Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition
             Dim Param As JoinCondition
             Dim ColumnName As String
 
@@ -1478,7 +1478,7 @@ Public MustInherit Class _PlanoSaude
     ''' Validation runs before any row is added or positioned, so an invalid info leaves the
     ''' recordset unchanged.
     ''' </summary>
-    Public Sub AddNew(ByVal objPlanoSaudeInfo As PlanoSaudeInfo)
+    Public Overloads Sub AddNew(ByVal objPlanoSaudeInfo As PlanoSaudeInfo)
         Try
             ValidaDados(objPlanoSaudeInfo)
             ' When rows are loaded and one with the same key exists, the search leaves the

@@ -938,7 +938,7 @@ Public MustInherit Class _PlanoSaudeDescontos
         ''' if none exists yet. Calling it again for the same column returns the existing condition
         ''' and adds no duplicate.
         ''' </summary>
-        Public Overloads Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.EqualTo) As JoinCondition
+        Public Overloads Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition
 
             'Caso FromJoinClause For Nothing, reference o JoinClause diretamente
             Dim referenceText As String

@@ -1043,7 +1043,7 @@ Public MustInherit Class _PlanoSaudeFaixas
     ''' the info object: a match is overwritten in place, otherwise a new row is added. With no rows
     ''' loaded a new row is always added.
     ''' </summary>
-    Public Sub AddNew(ByVal objPlanoSaudeFaixasInfo As PlanoSaudeFaixasInfo)
+    Public Overloads Sub AddNew(ByVal objPlanoSaudeFaixasInfo As PlanoSaudeFaixasInfo)
 
 	    Try
 		    ValidaDados(objPlanoSaudeFaixasInfo)

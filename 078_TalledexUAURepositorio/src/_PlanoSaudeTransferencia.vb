@@ -752,7 +752,7 @@ Public MustInherit Class _PlanoSaudeTransferencia
     ''' that row is overwritten instead of a second one being added. A new row is added only when
     ''' the key is not found or nothing is loaded.
     ''' </summary>
-    Public Sub AddNew(ByVal objPlanoSaudeTransferenciaInfo As PlanoSaudeTransferenciaInfo)
+    Public Overloads Sub AddNew(ByVal objPlanoSaudeTransferenciaInfo As PlanoSaudeTransferenciaInfo)
         Try
             ValidaDados(objPlanoSaudeTransferenciaInfo)
 

@@ -2336,7 +2336,7 @@ Public MustInherit Class _PrdSrv
     ''' overwritten in place. Otherwise a new row is added. Validation runs first, so a failing
     ''' info changes no row.
     ''' </summary>
-    Public Sub AddNew(ByVal objPrdSrvInfo As PrdSrvInfo)
+    Public Overloads Sub AddNew(ByVal objPrdSrvInfo As PrdSrvInfo)
         Try
             'Regra UAU 1.04
             ValidaDados(objPrdSrvInfo)

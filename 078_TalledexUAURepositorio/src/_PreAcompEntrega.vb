@@ -1580,7 +1580,7 @@ Public MustInherit Class _PreAcompEntrega
 		''' <returns>Retorna o objeto da classe <c>JoinCondition</c> representando a condiçăo de join</returns>
 		''' <remarks></remarks>
 		''' <seealso cref="JoinCondition" />
-		Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.AND_) As JoinCondition
+		Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition
 			Dim qname As String
 			Dim jcond As JoinCondition
 

@@ -464,7 +464,7 @@ Public MustInherit Class _Premissas
     ''' that row is overwritten instead of a duplicate being added. An empty set always gets a
     ''' new row.
     ''' </summary>
-    Public Sub AddNew(ByVal objPremissasInfo As PremissasInfo)
+    Public Overloads Sub AddNew(ByVal objPremissasInfo As PremissasInfo)
         
         Try
             ValidaDados(objPremissasInfo)

@@ -2310,7 +2310,7 @@ Public MustInherit Class _ProcessoArquivoPgtoGerado
 	''' that row is overwritten in place and no new row is added. With no rows loaded, a new row is
 	''' always added. Num_papg is never copied, since it is the identity.
 	''' </summary>
-	Public Sub AddNew(ByVal objProcessoArquivoPgtoGeradoInfo As ProcessoArquivoPgtoGeradoInfo)
+	Public Overloads Sub AddNew(ByVal objProcessoArquivoPgtoGeradoInfo As ProcessoArquivoPgtoGeradoInfo)
 
 		Try
 			

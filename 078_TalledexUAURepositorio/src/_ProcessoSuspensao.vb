@@ -1240,7 +1240,7 @@ Public MustInherit Class _ProcessoSuspensao
     End Sub
 
     'BusinessEntity - PREPARA PARA INSERT OU UPDATE
-    Public Sub AddNew(ByVal objProcessoSuspensaoInfo As ProcessoSuspensaoInfo)
+    Public Overloads Sub AddNew(ByVal objProcessoSuspensaoInfo As ProcessoSuspensaoInfo)
         Try
             ' Validation runs before FindByPrimaryKey moves the cursor or AddNew creates a
             ' row. Invalid input therefore leaves both the cursor and the row set untouched.

@@ -1186,7 +1186,7 @@ Public MustInherit Class _Programas
 
 
 	'' Programas
-	Public Sub AddNew(ByVal objProgramasInfo As Talledex.UAU.Repositorio.ProgramasInfo)
+	Public Overloads Sub AddNew(ByVal objProgramasInfo As Talledex.UAU.Repositorio.ProgramasInfo)
 		Try
 			' Validation runs before any row is added or located, so a rejected info leaves the
 			' loaded rows untouched.

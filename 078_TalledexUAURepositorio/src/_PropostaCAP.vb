@@ -574,7 +574,7 @@ Public MustInherit Class _PropostaCAP
        End Sub
 
 
-           Public Function AddJoinCondition(ByVal FromJoinClause as JoinClause, ColumnParameter as Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.And_) As JoinCondition
+           Public Function AddJoinCondition(ByVal FromJoinClause as JoinClause, ColumnParameter as Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition
 
                Dim ColumnName As String
 
@@ -701,7 +701,7 @@ Public MustInherit Class _PropostaCAP
 	'''<summary>
        ''' Add PropostaCAPInfo The information still not in database.
        '''</summary>
-       public Sub AddNew(ByVal objPropostaCAPInfo as PropostaCAPInfo)
+       public Overloads Sub AddNew(ByVal objPropostaCAPInfo as PropostaCAPInfo)
 		Try
 			Call ValidaDados(objPropostaCAPInfo)
 

@@ -993,7 +993,7 @@ Public MustInherit Class _PropostaClientes
     ''' same key exists, that row is overwritten. Otherwise a new row is added. An empty set always
     ''' gets a new row.
     ''' </summary>
-    Public Sub AddNew(objPropostaClientesInfo As PropostaClientesInfo)
+    Public Overloads Sub AddNew(objPropostaClientesInfo As PropostaClientesInfo)
         Try
             Me.ValidaDados(objPropostaClientesInfo)
             'pesquisa na base de dados

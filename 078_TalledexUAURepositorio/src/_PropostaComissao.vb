@@ -1802,7 +1802,7 @@ Public MustInherit Class _PropostaComissao
     ''' Writes the info values into the loaded row set without touching the database. The row only
     ''' reaches the table when the entity is saved.
     ''' </summary>
-    Public Sub AddNew(ByVal objPropostaComissaoInfo As PropostaComissaoInfo)
+    Public Overloads Sub AddNew(ByVal objPropostaComissaoInfo As PropostaComissaoInfo)
 
         Try
             ' Validation runs before any row is added, so a failure leaves the row set unchanged.

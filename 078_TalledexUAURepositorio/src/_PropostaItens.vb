@@ -1567,7 +1567,7 @@ Public MustInherit Class _PropostaItens
         ''' Registers or reuses a condition on the given source column. A new condition is
         ''' created with the EQ operand.
         ''' </summary>
-        Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.EQ) As JoinCondition
+        Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition
             ' Without a source clause the bare column name is used. Otherwise the name is
             ' qualified with the joined alias. For example, alias "P" and parameter
             ' "@Prod_pit" give "[P].[Prod_pit]".

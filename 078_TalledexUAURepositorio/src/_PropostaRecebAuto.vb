@@ -872,7 +872,7 @@ Public MustInherit Class _PropostaRecebAuto
 	End Sub
 	' -------- Fim dos Métodos para Validação
 
-	Public Sub AddNew(ByVal objPropostaRecebAutoInfo As PropostaRecebAutoInfo) 
+	Public Overloads Sub AddNew(ByVal objPropostaRecebAutoInfo As PropostaRecebAutoInfo) 
 		' Validation runs before any row is touched, so a missing TipoPpar_rea leaves the loaded
 		' set unchanged. When rows are loaded and FindByPrimaryKey finds a match, that row stays
 		' current and the assignments below overwrite it instead of adding a row. An empty set

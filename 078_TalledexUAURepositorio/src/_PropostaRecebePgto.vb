@@ -2705,7 +2705,7 @@ End Sub
 #End Region
 
 #Region "InsertAtAll"
-	Public Sub AddNew(objPropostaRecebePgtoInfo As PropostaRecebePgtoInfo)
+	Public Overloads Sub AddNew(objPropostaRecebePgtoInfo As PropostaRecebePgtoInfo)
 		Try
 			ValidaDados(objPropostaRecebePgtoInfo)
 

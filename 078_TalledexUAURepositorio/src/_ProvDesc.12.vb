@@ -29,7 +29,7 @@ Partial Public MustInherit Class _ProvDesc
 					' The field name, the table name "ProvDesc" and the operand are fixed
 					' here. The other properties in this class follow the same pattern and
 					' differ only in the field they name.
-					Dim where As JoinCondition = New JoinCondition("ExtensaoDecisao_PD", Parameters.ExtensaoDecisao_PD, "", WhereParameter.Operand.ENTRE_ASPAS, False, Nothing, "ProvDesc")
+					Dim where As JoinCondition = New JoinCondition("ExtensaoDecisao_PD", Parameters.ExtensaoDecisao_PD, "", WhereParameter.Operand.Equal, False, Nothing, "ProvDesc")
 					_clause.AddJoinCondition( where )
 					Return where
 				End If
@@ -42,7 +42,7 @@ Partial Public MustInherit Class _ProvDesc
 				If _clause.JoinConditions.ContainsKey("InicioValidade_PD") Then
 					Return _clause.JoinConditions("InicioValidade_PD")
 				Else
-					Dim where As JoinCondition = New JoinCondition("InicioValidade_PD", Parameters.InicioValidade_PD, "", WhereParameter.Operand.ENTRE_ASPAS, False, Nothing, "ProvDesc")
+					Dim where As JoinCondition = New JoinCondition("InicioValidade_PD", Parameters.InicioValidade_PD, "", WhereParameter.Operand.Equal, False, Nothing, "ProvDesc")
 					_clause.AddJoinCondition( where )
 					Return where
 				End If
@@ -55,7 +55,7 @@ Partial Public MustInherit Class _ProvDesc
 				If _clause.JoinConditions.ContainsKey("TerminoValidade_PD") Then
 					Return _clause.JoinConditions("TerminoValidade_PD")
 				Else
-					Dim where As JoinCondition = New JoinCondition("TerminoValidade_PD", Parameters.TerminoValidade_PD, "", WhereParameter.Operand.ENTRE_ASPAS, False, Nothing, "ProvDesc")
+					Dim where As JoinCondition = New JoinCondition("TerminoValidade_PD", Parameters.TerminoValidade_PD, "", WhereParameter.Operand.Equal, False, Nothing, "ProvDesc")
 					_clause.AddJoinCondition( where )
 					Return where
 				End If
@@ -68,7 +68,7 @@ Partial Public MustInherit Class _ProvDesc
 				If _clause.JoinConditions.ContainsKey("DiasTrabDescFolha_PD") Then
 					Return _clause.JoinConditions("DiasTrabDescFolha_PD")
 				Else
-					Dim where As JoinCondition = New JoinCondition("DiasTrabDescFolha_PD", Parameters.DiasTrabDescFolha_PD, "", WhereParameter.Operand.ENTRE_ASPAS, False, Nothing, "ProvDesc")
+					Dim where As JoinCondition = New JoinCondition("DiasTrabDescFolha_PD", Parameters.DiasTrabDescFolha_PD, "", WhereParameter.Operand.Equal, False, Nothing, "ProvDesc")
 					_clause.AddJoinCondition( where )
 					Return where
 				End If
@@ -81,7 +81,7 @@ Partial Public MustInherit Class _ProvDesc
 				If _clause.JoinConditions.ContainsKey("DiasTrabDescAdiant_PD") Then
 					Return _clause.JoinConditions("DiasTrabDescAdiant_PD")
 				Else
-					Dim where As JoinCondition = New JoinCondition("DiasTrabDescAdiant_PD", Parameters.DiasTrabDescAdiant_PD, "", WhereParameter.Operand.ENTRE_ASPAS, False, Nothing, "ProvDesc")
+					Dim where As JoinCondition = New JoinCondition("DiasTrabDescAdiant_PD", Parameters.DiasTrabDescAdiant_PD, "", WhereParameter.Operand.Equal, False, Nothing, "ProvDesc")
 					_clause.AddJoinCondition( where )
 					Return where
 				End If
@@ -94,7 +94,7 @@ Partial Public MustInherit Class _ProvDesc
 				If _clause.JoinConditions.ContainsKey("DiasTrabDescRescisao_PD") Then
 					Return _clause.JoinConditions("DiasTrabDescRescisao_PD")
 				Else
-					Dim where As JoinCondition = New JoinCondition("DiasTrabDescRescisao_PD", Parameters.DiasTrabDescRescisao_PD, "", WhereParameter.Operand.ENTRE_ASPAS, False, Nothing, "ProvDesc")
+					Dim where As JoinCondition = New JoinCondition("DiasTrabDescRescisao_PD", Parameters.DiasTrabDescRescisao_PD, "", WhereParameter.Operand.Equal, False, Nothing, "ProvDesc")
 					_clause.AddJoinCondition( where )
 					Return where
 				End If
@@ -107,7 +107,7 @@ Partial Public MustInherit Class _ProvDesc
 				If _clause.JoinConditions.ContainsKey("CapEstorno_PD") Then
 					Return _clause.JoinConditions("CapEstorno_PD")
 				Else
-					Dim where As JoinCondition = New JoinCondition("CapEstorno_PD", Parameters.CapEstorno_PD, "", WhereParameter.Operand.ENTRE_ASPAS, False, Nothing, "ProvDesc")
+					Dim where As JoinCondition = New JoinCondition("CapEstorno_PD", Parameters.CapEstorno_PD, "", WhereParameter.Operand.Equal, False, Nothing, "ProvDesc")
 					_clause.AddJoinCondition( where )
 					Return where
 				End If
@@ -120,7 +120,7 @@ Partial Public MustInherit Class _ProvDesc
 				If _clause.JoinConditions.ContainsKey("Observacao_PD") Then
 					Return _clause.JoinConditions("Observacao_PD")
 				Else
-					Dim where As JoinCondition = New JoinCondition("Observacao_PD", Parameters.Observacao_PD, "", WhereParameter.Operand.ENTRE_ASPAS, False, Nothing, "ProvDesc")
+					Dim where As JoinCondition = New JoinCondition("Observacao_PD", Parameters.Observacao_PD, "", WhereParameter.Operand.Equal, False, Nothing, "ProvDesc")
 					_clause.AddJoinCondition( where )
 					Return where
 				End If
@@ -133,7 +133,7 @@ Partial Public MustInherit Class _ProvDesc
 				If _clause.JoinConditions.ContainsKey("Alocacao_PD") Then
 					Return _clause.JoinConditions("Alocacao_PD")
 				Else
-					Dim where As JoinCondition = New JoinCondition("Alocacao_PD", Parameters.Alocacao_PD, "", WhereParameter.Operand.ENTRE_ASPAS, False, Nothing, "ProvDesc")
+					Dim where As JoinCondition = New JoinCondition("Alocacao_PD", Parameters.Alocacao_PD, "", WhereParameter.Operand.Equal, False, Nothing, "ProvDesc")
 					_clause.AddJoinCondition( where )
 					Return where
 				End If
@@ -146,7 +146,7 @@ Partial Public MustInherit Class _ProvDesc
 				If _clause.JoinConditions.ContainsKey("AlocacaoDiasTrabDesc_PD") Then
 					Return _clause.JoinConditions("AlocacaoDiasTrabDesc_PD")
 				Else
-					Dim where As JoinCondition = New JoinCondition("AlocacaoDiasTrabDesc_PD", Parameters.AlocacaoDiasTrabDesc_PD, "", WhereParameter.Operand.ENTRE_ASPAS, False, Nothing, "ProvDesc")
+					Dim where As JoinCondition = New JoinCondition("AlocacaoDiasTrabDesc_PD", Parameters.AlocacaoDiasTrabDesc_PD, "", WhereParameter.Operand.Equal, False, Nothing, "ProvDesc")
 					_clause.AddJoinCondition( where )
 					Return where
 				End If
@@ -159,7 +159,7 @@ Partial Public MustInherit Class _ProvDesc
 				If _clause.JoinConditions.ContainsKey("IncImp_PD") Then
 					Return _clause.JoinConditions("IncImp_PD")
 				Else
-					Dim where As JoinCondition = New JoinCondition("IncImp_PD", Parameters.IncImp_PD, "", WhereParameter.Operand.ENTRE_ASPAS, False, Nothing, "ProvDesc")
+					Dim where As JoinCondition = New JoinCondition("IncImp_PD", Parameters.IncImp_PD, "", WhereParameter.Operand.Equal, False, Nothing, "ProvDesc")
 					_clause.AddJoinCondition( where )
 					Return where
 				End If

@@ -2193,7 +2193,7 @@ Public MustInherit Class _ProvDescCalcMes
 	''' with the same key already exists, that row is overwritten instead of adding a duplicate. On
 	''' an empty row set a new row is always appended.
 	''' </summary>
-	Public Sub AddNew(objProvDescCalcMesInfo As ProvDescCalcMesInfo)
+	Public Overloads Sub AddNew(objProvDescCalcMesInfo As ProvDescCalcMesInfo)
 
 		Try
 			ValidaDados(objProvDescCalcMesInfo)

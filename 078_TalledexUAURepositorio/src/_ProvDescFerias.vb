@@ -1999,7 +1999,7 @@ Public MustInherit Class _ProvDescFerias
         End Try
     End Sub
 
-    Public Sub AddNew(ByVal objProvDescFeriasInfo As ProvDescFeriasInfo)
+    Public Overloads Sub AddNew(ByVal objProvDescFeriasInfo As ProvDescFeriasInfo)
         Try
             ValidaDados(objProvDescFeriasInfo)
 

@@ -455,7 +455,7 @@ Public MustInherit Class _ProvDescFeriasDetalhe
         End Try
     End Sub
 
-    Public Sub AddNew(ByVal objProvDescFeriasDetalheInfo As ProvDescFeriasDetalheInfo)
+    Public Overloads Sub AddNew(ByVal objProvDescFeriasDetalheInfo As ProvDescFeriasDetalheInfo)
         Try
 
             ValidaDados(objProvDescFeriasDetalheInfo)

@@ -1201,7 +1201,7 @@ Public MustInherit Class _ProvDescTarefa
     ''' a repeated key updates the row instead of duplicating it. On an empty set a row is always
     ''' added.
     ''' </summary>
-    Public Sub AddNew(ByVal objProvDescTarefaInfo As ProvDescTarefaInfo)
+    Public Overloads Sub AddNew(ByVal objProvDescTarefaInfo As ProvDescTarefaInfo)
         Try
             Me.ValidaDados(objProvDescTarefaInfo)
 

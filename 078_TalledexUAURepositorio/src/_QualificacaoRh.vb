@@ -1440,7 +1440,7 @@ Public MustInherit Class _QualificacaoRh
 	''' Copies an info object into the loaded recordset. If a row with the same key is already
 	''' loaded it is overwritten in place; otherwise a new row is added.
 	''' </summary>
-	Public Sub AddNew(ByVal objQualificacaoRhInfo As QualificacaoRhInfo)
+	Public Overloads Sub AddNew(ByVal objQualificacaoRhInfo As QualificacaoRhInfo)
 		Try
 		ValidaDados(objQualificacaoRhInfo)
 		

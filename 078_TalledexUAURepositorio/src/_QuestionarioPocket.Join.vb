@@ -54,7 +54,7 @@ Partial Public MustInherit Class _QuestionarioPocket
 			''' </summary>
 			Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, _
 											  ByVal ColumnParameter as Parameter, _
-											  Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.AndOperand) As JoinCondition
+											  Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition
 				Dim condition As JoinCondition
 				Dim columnName As String
 

@@ -343,7 +343,7 @@ Public MustInherit Class _Raca
     ''' <summary>
     ''' Validation runs before any row is added, so invalid input leaves the set unchanged.
     ''' </summary>
-    Public Sub AddNew(ByVal objRacaInfo As RacaInfo)
+    Public Overloads Sub AddNew(ByVal objRacaInfo As RacaInfo)
         Try
             ValidaDados(objRacaInfo)
             ' With rows already loaded, the key is looked up first and a new row is added only

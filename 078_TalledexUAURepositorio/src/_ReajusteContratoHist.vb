@@ -984,7 +984,7 @@ End Sub
 ''' Fills a row from the info object. If a row with the same key is already loaded, that row is
 ''' overwritten in place, so loading the same key twice never adds a second row.
 ''' </summary>
-Public Sub AddNew(ByVal objReajusteContratoHistInfo As ReajusteContratoHistInfo)
+Public Overloads Sub AddNew(ByVal objReajusteContratoHistInfo As ReajusteContratoHistInfo)
 
   Try
 	  	

@@ -2784,7 +2784,7 @@ End Class
 	''' the same key. Validation runs first, so a missing TipoPrc_Rea or ObraPrc_Rea stops the
 	''' method before any row is added or changed.
 	''' </summary>
-	Public Sub AddNew(ByVal objRecebAutoInfo As RecebAutoInfo)
+	Public Overloads Sub AddNew(ByVal objRecebAutoInfo As RecebAutoInfo)
 		Try
 			ValidaDados(objRecebAutoInfo)
 

@@ -2150,7 +2150,7 @@ Public MustInherit Class _RecebePgtoCartao
     ''' It only writes to the loaded rows; Insert and Alter are the calls that pass an info
     ''' object to the database.
     ''' </summary>
-    Public Sub AddNew(ByVal objRecebePgtoCartaoInfo As RecebePgtoCartaoInfo)
+    Public Overloads Sub AddNew(ByVal objRecebePgtoCartaoInfo As RecebePgtoCartaoInfo)
 
         Try
 

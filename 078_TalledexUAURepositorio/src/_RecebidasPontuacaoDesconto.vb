@@ -1717,7 +1717,7 @@ Public MustInherit Class _RecebidasPontuacaoDesconto
     ''' Fills a row in the loaded set from the info object; nothing is written to the database here.
     ''' The info object is validated first, and a failure leaves the set unchanged.
     ''' </summary>
-    Public Sub AddNew(ByVal objRecebidasPontuacaoDescontoInfo As RecebidasPontuacaoDescontoInfo)
+    Public Overloads Sub AddNew(ByVal objRecebidasPontuacaoDescontoInfo As RecebidasPontuacaoDescontoInfo)
         Try
 
             ValidaDados(objRecebidasPontuacaoDescontoInfo)

@@ -446,7 +446,7 @@ Partial Public MustInherit Class _RegistroControleMaterial
        ''' Validates first, so a missing Cod_ContMat or Obra_ContMat leaves the loaded rows
        ''' untouched. A new row is added only when no loaded row matches the key.
        ''' </summary>
-       Public Sub AddNew(objRegistroControleMaterialInfo as RegistroControleMaterialInfo)
+       Public Overloads Sub AddNew(objRegistroControleMaterialInfo as RegistroControleMaterialInfo)
 
 		Try
 			ValidaDados(objRegistroControleMaterialInfo)

@@ -2934,7 +2934,7 @@ Public MustInherit Class _RegistroNaoConformidade
 		''' "Emp_RNConf". Otherwise it is qualified with the other join's alias: alias "X" gives
 		''' "[X].[Emp_RNConf]".
 		''' </summary>
-		Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand As Talledex.UAU.DAL.WhereParameter.Operand = Talledex.UAU.DAL.WhereParameter.Operand.EqualsTo) As Talledex.UAU.DAL.JoinCondition
+		Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand As Talledex.UAU.DAL.WhereParameter.Operand = Talledex.UAU.DAL.WhereParameter.Operand.Equal) As Talledex.UAU.DAL.JoinCondition
 			Dim WhereColumn As Talledex.UAU.DAL.JoinCondition
 			Dim ColumnName As String
 			If FromJoinClause Is Nothing Then

@@ -1533,7 +1533,7 @@ Public MustInherit Class _RegistroRecebiveisContrato
     ''' Adiciona um novo RegistroRecebiveisContratoInfo no banco de dados.
     ''' </summary>
     ''' <param name="objRegistroRecebiveisContratoInfo">Objeto que deve ser adicionado.</param>
-    Public Sub AddNew(ByVal objRegistroRecebiveisContratoInfo As RegistroRecebiveisContratoInfo)
+    Public Overloads Sub AddNew(ByVal objRegistroRecebiveisContratoInfo As RegistroRecebiveisContratoInfo)
         ' Validation runs before the cursor moves or a row is added. A rejected object therefore
         ' leaves the current row and RowCount unchanged.
         Try

@@ -1208,7 +1208,7 @@ Public MustInherit Class _RegistroRecebiveisMutuarioContato
 	''' FindByPrimaryKey leaves the cursor on it and that row is overwritten. Otherwise a new row is
 	''' added. So a repeated key updates the loaded row instead of adding a duplicate.
 	''' </summary>
-	Public Sub AddNew(ByVal objRegistroRecebiveisMutuarioContatoInfo As RegistroRecebiveisMutuarioContatoInfo)
+	Public Overloads Sub AddNew(ByVal objRegistroRecebiveisMutuarioContatoInfo As RegistroRecebiveisMutuarioContatoInfo)
 		Try
 			ValidaDados(objRegistroRecebiveisMutuarioContatoInfo)
 

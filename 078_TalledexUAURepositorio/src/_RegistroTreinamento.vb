@@ -860,7 +860,7 @@ Public MustInherit Class _RegistroTreinamento
     ''' loaded or no loaded row has the same key. When a match exists its values are written
     ''' over in place, so two calls with the same key leave one row.
     ''' </summary>
-    Public Sub AddNew(objRegistroTreinamentoInfo As RegistroTreinamentoInfo)
+    Public Overloads Sub AddNew(objRegistroTreinamentoInfo As RegistroTreinamentoInfo)
         Try
 
             ' Validation runs before any row is added, so a validation error leaves the loaded

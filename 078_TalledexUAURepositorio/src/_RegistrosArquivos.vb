@@ -519,7 +519,7 @@ end try
     ''' The Info is validated before any row is added, so a failed check leaves the recordset
     ''' unchanged.
     ''' </summary>
-    Public Sub AddNew(ByVal objRegistrosArquivosInfo As RegistrosArquivosInfo)
+    Public Overloads Sub AddNew(ByVal objRegistrosArquivosInfo As RegistrosArquivosInfo)
         
         Try
       

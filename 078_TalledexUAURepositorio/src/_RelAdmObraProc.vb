@@ -1225,7 +1225,7 @@ Public MustInherit Class _RelAdmObraProc
         ''' The condition is created with Equal_ and with ColumnParameter as its value parameter. An
         ''' existing condition for the same column text is returned unchanged.
         ''' </summary>
-        Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal_) As JoinCondition
+        Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition
 
             Dim Col As String
             If FromJoinClause Is Nothing Then

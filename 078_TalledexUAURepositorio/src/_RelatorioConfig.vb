@@ -557,7 +557,7 @@ Public MustInherit Class _RelatorioConfig
 			End Try
 		End Sub
 
-	Public Sub AddNew(ByVal objRelatorioConfigInfo As RelatorioConfigInfo)
+	Public Overloads Sub AddNew(ByVal objRelatorioConfigInfo As RelatorioConfigInfo)
 		Try
 			ValidaDados(objRelatorioConfigInfo)
 	

@@ -1892,7 +1892,7 @@ Public MustInherit Class _RequisicaoEstoqueMob
 
 #Region "Comandos"
     'Realiza a inclusão de registros no banco de dados.
-    Public Sub AddNew(objRequisicaoEstoqueMobInfo As RequisicaoEstoqueMobInfo)
+    Public Overloads Sub AddNew(objRequisicaoEstoqueMobInfo As RequisicaoEstoqueMobInfo)
 
         Try
 

@@ -618,7 +618,7 @@ Public MustInherit Class _RequisicaoParametrosProjecao
     ''' is overwritten rather than duplicated. With no rows loaded, a new row is always appended.
     ''' All nine fields are then copied, the key columns included.
     ''' </summary>
-    Public Sub AddNew(ByVal objRequisicaoParametrosProjecaoInfo As RequisicaoParametrosProjecaoInfo)
+    Public Overloads Sub AddNew(ByVal objRequisicaoParametrosProjecaoInfo As RequisicaoParametrosProjecaoInfo)
 
         'Tratamento de erros
         Try
@@ -1470,7 +1470,7 @@ Public MustInherit Class _RequisicaoParametrosProjecao
         ''' "[R].[Obra_rpp]". If a condition with that key already exists, it is returned as is, and
         ''' the Operand of the later call is ignored.
         ''' </summary>
-        Public Function AddJoinCondition(FromJoinClause As JoinClause, ColumnParameter As UAUADODB.Parameter, Optional Operand As WhereParameter.Operand = WhereParameter.Operand.EqualTo) As JoinCondition
+        Public Function AddJoinCondition(FromJoinClause As JoinClause, ColumnParameter As UAUADODB.Parameter, Optional Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition
 
             Dim result As JoinCondition = Nothing
             Dim KeyName as string

@@ -744,7 +744,7 @@ Public MustInherit Class _RequisicoesFaturamentoDireto
     End Sub
 
 #End Region
-    Public Sub AddNew(ByVal objRequisicoesFaturamentoDiretoInfo As RequisicoesFaturamentoDiretoInfo)
+    Public Overloads Sub AddNew(ByVal objRequisicoesFaturamentoDiretoInfo As RequisicoesFaturamentoDiretoInfo)
         
         Try
             

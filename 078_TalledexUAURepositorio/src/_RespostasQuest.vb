@@ -1601,7 +1601,7 @@ Public MustInherit Class _RespostasQuest
     ''' Insere um novo objeto no BD e o atribui a corrente. 
     ''' </summary>
     ''' <param name="objRespostasQuestInfo">Objeto a ser inserido.</param>
-    Public Sub AddNew(ByVal objRespostasQuestInfo As RespostasQuestInfo)
+    Public Overloads Sub AddNew(ByVal objRespostasQuestInfo As RespostasQuestInfo)
         Try
             ValidaDados(objRespostasQuestInfo)
             ' RowCount is an Integer read as a Boolean, so any nonzero count searches the loaded

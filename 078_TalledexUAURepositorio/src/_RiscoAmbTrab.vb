@@ -569,7 +569,7 @@ Public MustInherit Class _RiscoAmbTrab
 	''' six values below, so a key already in the view is overwritten and not duplicated. With
 	''' no rows loaded, a new row is always added.
 	''' </summary>
-	Public Sub AddNew(ByVal objRiscoAmbTrabInfo As RiscoAmbTrabInfo)
+	Public Overloads Sub AddNew(ByVal objRiscoAmbTrabInfo As RiscoAmbTrabInfo)
 		Try
 
 			ValidaDados(objRiscoAmbTrabInfo)

@@ -1459,7 +1459,7 @@ Public MustInherit Class _RiscoAmbienteTrabalho
     '''
     ''' </code>
     ''' </example>
-    Public Sub AddNew(ByVal objRiscoAmbienteTrabalhoInfo As RiscoAmbienteTrabalhoInfo)
+    Public Overloads Sub AddNew(ByVal objRiscoAmbienteTrabalhoInfo As RiscoAmbienteTrabalhoInfo)
 
         Try
             

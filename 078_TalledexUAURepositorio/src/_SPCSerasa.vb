@@ -847,7 +847,7 @@ Public ReadOnly Property Aggregate() As AggregateClause
 	''' otherwise the matching row is overwritten in place. With no rows loaded, a new row is
 	''' always added.
 	''' </summary>
-	Public Sub AddNew(ByVal objSPCSerasaInfo As SPCSerasaInfo)
+	Public Overloads Sub AddNew(ByVal objSPCSerasaInfo As SPCSerasaInfo)
 		Try
 			' Validation runs before any row is added or positioned. An object with missing
 			' required fields therefore leaves the recordset unchanged.

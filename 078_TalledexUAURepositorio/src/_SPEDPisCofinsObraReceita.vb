@@ -961,7 +961,7 @@ Public MustInherit Class _SPEDPisCofinsObraReceita
 		Public Function AddJoinCondition( _
 			ByVal FromJoinClause As JoinClause, _
 			ByVal ColumnParameter As UAUADODB.Parameter, _
-			Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.EQ _
+			Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal _
 			) As JoinCondition
 
 			Dim ON_ClauseYet As JoinCondition

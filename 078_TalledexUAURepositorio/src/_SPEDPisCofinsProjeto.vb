@@ -677,7 +677,7 @@ End Sub
 ''' matches, so a duplicate key overwrites the matching row in place. When nothing is loaded, a
 ''' row is always added.
 ''' </summary>
-Public Sub AddNew(ByVal objSPEDPisCofinsProjetoInfo As SPEDPisCofinsProjetoInfo)
+Public Overloads Sub AddNew(ByVal objSPEDPisCofinsProjetoInfo As SPEDPisCofinsProjetoInfo)
 
     Try
 

@@ -1620,7 +1620,7 @@ Public MustInherit Class _SaidaRequisicaoEstoqueMob
     ''' key, that row becomes current and is overwritten. Otherwise a new row is added. When
     ''' nothing is loaded, a new row is always added.
     ''' </summary>
-    Public Sub AddNew(objSaidaRequisicaoEstoqueMobInfo As SaidaRequisicaoEstoqueMobInfo)
+    Public Overloads Sub AddNew(objSaidaRequisicaoEstoqueMobInfo As SaidaRequisicaoEstoqueMobInfo)
         Try
 
             ValidaDados(objSaidaRequisicaoEstoqueMobInfo)

@@ -957,7 +957,7 @@ Public MustInherit Class _SalarioFunc
 	''' and Num_SalF is found, it is overwritten in place. Otherwise a new row is appended. A
 	''' duplicate key therefore never adds a second row here.
 	''' </summary>
-	Public Sub AddNew(ByVal objSalarioFuncInfo As SalarioFuncInfo)
+	Public Overloads Sub AddNew(ByVal objSalarioFuncInfo As SalarioFuncInfo)
 		Try
 			ValidaDados(objSalarioFuncInfo)
 

@@ -578,7 +578,7 @@ Public MustInherit Class _SecuritizacaoEtapa
 	''' Validates first, so an object with missing required fields throws before any row is added or
 	''' changed.
 	''' </summary>
-	Public Sub AddNew(byval objSecuritizacaoEtapaInfo As SecuritizacaoEtapaInfo)
+	Public Overloads Sub AddNew(byval objSecuritizacaoEtapaInfo As SecuritizacaoEtapaInfo)
 		Try
 			ValidaDados(objSecuritizacaoEtapaInfo)
 			

@@ -1177,7 +1177,7 @@ Public MustInherit Class _SequenciaParcelaProcesso
 	''' Save record to database
 	''' </summary>
 	''' <param name="objSequenciaParcelaProcessoInfo"></param>
-	Public Sub AddNew(objSequenciaParcelaProcessoInfo As SequenciaParcelaProcessoInfo)
+	Public Overloads Sub AddNew(objSequenciaParcelaProcessoInfo As SequenciaParcelaProcessoInfo)
 		Try						
 			ValidaDados(objSequenciaParcelaProcessoInfo)
 	

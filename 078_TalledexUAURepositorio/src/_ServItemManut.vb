@@ -1009,7 +1009,7 @@ Public MustInherit Class _ServItemManut
 
 	   End Sub
 		
-		Public Sub AddNew(ByVal objServItemManutInfo As ServItemManutInfo)
+		Public Overloads Sub AddNew(ByVal objServItemManutInfo As ServItemManutInfo)
 	    
 			Try
 	

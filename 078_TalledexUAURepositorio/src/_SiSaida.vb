@@ -817,7 +817,7 @@ Public MustInherit Class _SiSaida
     ''' loaded it is overwritten in place; otherwise a new row is added. Num_sisai is never copied,
     ''' so a new row gets its key only from the identity.
     ''' </summary>
-    Public Sub AddNew(ByVal objSiSaidaInfo As SiSaidaInfo)
+    Public Overloads Sub AddNew(ByVal objSiSaidaInfo As SiSaidaInfo)
         Try
 
             

@@ -373,7 +373,7 @@ Public MustInherit Class _SimulacoesGeral
     ''' found. A match is overwritten in place, so calling this twice with the same key leaves one
     ''' row, not two. With no rows loaded, the lookup is skipped and a row is always added.
     ''' </summary>
-    Public Sub AddNew (ByVal objSimulacoesGeralInfo As SimulacoesGeralInfo) 
+    Public Overloads Sub AddNew (ByVal objSimulacoesGeralInfo As SimulacoesGeralInfo) 
         Try 
 			
 			ValidaDados(objSimulacoesGeralInfo)

@@ -1112,7 +1112,7 @@ Public MustInherit Class _StatusCobranca
 
 #Region "CRUD"
 
-	Public Sub AddNew(objStatusCobrancaInfo as StatusCobrancaInfo)
+	Public Overloads Sub AddNew(objStatusCobrancaInfo as StatusCobrancaInfo)
 		Try
 			ValidaDados(objStatusCobrancaInfo)
 			' RowCount is an Integer used as a condition, so any nonzero count is True. When

@@ -501,7 +501,7 @@ Public MustInherit Class _StatusEscritura
     ''' 1º NÃO ESTÁ NULO então: caso já exista o registro(updade) senão: caso não tenha sido incluido ainda é feito então um INSERT.
     ''' 2º É NULO então: Não faz nada
     ''' </remarks>
-	Public Sub AddNew(ByVal objStatusEscrituraInfo As StatusEscrituraInfo)
+	Public Overloads Sub AddNew(ByVal objStatusEscrituraInfo As StatusEscrituraInfo)
 	
 		' Validation runs before any row is added or changed, so a validation failure leaves
 		' the recordset as it was.

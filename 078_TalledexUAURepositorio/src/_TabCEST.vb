@@ -481,7 +481,7 @@ Public MustInherit Class _TabCEST
         End Try
     End Sub
 
-    Public Sub AddNew(objTabCESTInfo As TabCESTInfo)
+    Public Overloads Sub AddNew(objTabCESTInfo As TabCESTInfo)
         Try
             'Verifica se dados não são nulos ("" ou nothing) para colunas declaradas como not null
             ValidaDados(objTabCESTInfo)

@@ -1288,7 +1288,7 @@ Public MustInherit Class _TabCodigoESocial
             Me._joinparameter.JoinConditions.Clear()
         End Sub
 
-       Public Function AddJoinCondition(FromJoinClause As JoinClause,ColumnParameter As Parameter, Optional Operand As WhereParameter.Operand = WhereParameter.Operand.And) As JoinCondition
+       Public Function AddJoinCondition(FromJoinClause As JoinClause,ColumnParameter As Parameter, Optional Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition
     
            Dim jc As JoinCondition
            Dim key As String

@@ -512,7 +512,7 @@ Public MustInherit Class _TabIndicadorOperacao
         End Try
     End Sub
 
-    Public Sub AddNew(objTabIndicadorOperacaoInfo As TabIndicadorOperacaoInfo)
+    Public Overloads Sub AddNew(objTabIndicadorOperacaoInfo As TabIndicadorOperacaoInfo)
         Try
 
 

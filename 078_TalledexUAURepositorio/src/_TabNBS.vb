@@ -865,7 +865,7 @@ Public MustInherit Class _TabNBS
 
 #Region "AddNew"
 
-    Public Sub AddNew(ByVal objTabNBSInfo As TabNBSInfo)
+    Public Overloads Sub AddNew(ByVal objTabNBSInfo As TabNBSInfo)
 
         Try
             ValidaDados(objTabNBSInfo)

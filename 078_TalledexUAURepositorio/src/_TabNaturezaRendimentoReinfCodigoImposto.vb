@@ -771,7 +771,7 @@ Private _joins As JoinsProxy = Nothing
         Public Function AddJoinCondition(
             FromJoinClause As JoinClause,
             ColumnParameter as Parameter,
-            Optional Operand As WhereParameter.Operand = WhereParameter.Operand.AND_) As JoinCondition
+            Optional Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition
 
             Dim jc As JoinCondition 
             Dim columnName As String
@@ -1000,7 +1000,7 @@ End Class
     ''' overwritten in place, so the same key never appears twice locally. Otherwise a new row
     ''' is added. Validation runs first, so invalid input never creates an empty row.
     ''' </summary>
-    Public Sub AddNew(objTabNaturezaRendimentoReinfCodigoImpostoInfo As TabNaturezaRendimentoReinfCodigoImpostoInfo)
+    Public Overloads Sub AddNew(objTabNaturezaRendimentoReinfCodigoImpostoInfo As TabNaturezaRendimentoReinfCodigoImpostoInfo)
 
         Try
 

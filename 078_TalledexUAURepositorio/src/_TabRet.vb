@@ -721,7 +721,7 @@ Public MustInherit Class _TabRet
     ''' overwritten; a new row is added only when none matches or the set is empty. Num_ret is never
     ''' assigned because it is the identity.
     ''' </summary>
-    Public Sub AddNew(objTabRetInfo As TabRetInfo)
+    Public Overloads Sub AddNew(objTabRetInfo As TabRetInfo)
         Try
             ValidaDados(objTabRetInfo)
 

@@ -511,7 +511,7 @@ Public MustInherit Class _TarefaAcServicoFunc
     ''' row becomes current and its fields are overwritten. A new row is added only when no
     ''' match is found or nothing is loaded.
     ''' </summary>
-    Public Sub AddNew(objTarefaAcServicoFuncInfo As TarefaAcServicoFuncInfo)
+    Public Overloads Sub AddNew(objTarefaAcServicoFuncInfo As TarefaAcServicoFuncInfo)
         Try
             ' Validation runs before any row is added, so invalid input leaves the loaded set
             ' unchanged.

@@ -2279,7 +2279,7 @@ Public MustInherit Class _TarifaAuditoriaCategoriaCap
 		''' ValidaDados runs before any row is touched. A missing required field therefore throws
 		''' without adding or changing a row.
 		''' </summary>
-		Public Sub AddNew(ByVal objTarifaAuditoriaCategoriaCapInfo As TarifaAuditoriaCategoriaCapInfo)
+		Public Overloads Sub AddNew(ByVal objTarifaAuditoriaCategoriaCapInfo As TarifaAuditoriaCategoriaCapInfo)
 			
 			Try	
 				'*********************************************************************************

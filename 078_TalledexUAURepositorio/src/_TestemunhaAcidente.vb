@@ -611,7 +611,7 @@ Private _joins As JoinsProxy = Nothing
 
     '*******************************************************************
     'MÈtodo que faz a inclusao de um nova linha de registro utilizando AddNew 
-    Public Sub AddNew(ByVal objTestemunhaAcidenteInfo As TestemunhaAcidenteInfo)
+    Public Overloads Sub AddNew(ByVal objTestemunhaAcidenteInfo As TestemunhaAcidenteInfo)
         '<Insert=CustomizationAddNew/>
         Try ' EXECUTE VALIDAÈAO DE DADOS
             ' Validation runs first, so an info that fails leaves the loaded rows untouched and no

@@ -1068,7 +1068,7 @@ Private Sub ValidaDados(objTipoCombustivelInfo As TipoCombustivelInfo)
        End Try
    End Sub
    	
-Public Sub AddNew(objTipoCombustivelInfo As TipoCombustivelInfo)
+Public Overloads Sub AddNew(objTipoCombustivelInfo As TipoCombustivelInfo)
 	Try
 			ValidaDados(objTipoCombustivelInfo)
 	

@@ -1210,7 +1210,7 @@ Public MustInherit Class _TipoImposto
 		End Try
 	End Sub
 
-	Public Sub AddNew(ByVal objTipoImpostoInfo As TipoImpostoInfo)
+	Public Overloads Sub AddNew(ByVal objTipoImpostoInfo As TipoImpostoInfo)
 
 		Try
 			ValidaDados(objTipoImpostoInfo)

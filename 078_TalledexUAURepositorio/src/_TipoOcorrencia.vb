@@ -917,7 +917,7 @@ Public MustInherit Class _TipoOcorrencia
     ''' no loaded row has the same Num_Toc. Otherwise the matching row found by FindByPrimaryKey is
     ''' overwritten in place.
     ''' </summary>
-    Public Sub AddNew(ByVal objTipoOcorrenciaInfo As TipoOcorrenciaInfo)
+    Public Overloads Sub AddNew(ByVal objTipoOcorrenciaInfo As TipoOcorrenciaInfo)
         Try
             ValidaDados(objTipoOcorrenciaInfo)
             ' FindByPrimaryKey runs only when rows are loaded, because EOF on an empty view would

@@ -623,7 +623,7 @@ Public MustInherit Class _TipoProcessosDaEmpresa
             Me._joinparameter.JoinConditions.Clear()
         End Sub
 
-        Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand As Talledex.UAU.DAL.WhereParameter.Operand = Talledex.UAU.DAL.WhereParameter.Operand.E) As Talledex.UAU.DAL.JoinCondition
+        Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand As Talledex.UAU.DAL.WhereParameter.Operand = Talledex.UAU.DAL.WhereParameter.Operand.Equal) As Talledex.UAU.DAL.JoinCondition
             Dim JoinCond As Talledex.UAU.DAL.JoinCondition
             Dim fromTableName As String
             ' With no source join, the key is the bare column name, and this matches the keys the

@@ -1009,7 +1009,7 @@ End Sub
  ''' and a new row is added only when no match is found. An empty set always gets a new row.
  ''' Num_TipTre is never copied, because the key comes from the identity column.
  ''' </summary>
- Public Sub AddNew(objTipoTreinamentoInfo As TipoTreinamentoInfo)
+ Public Overloads Sub AddNew(objTipoTreinamentoInfo As TipoTreinamentoInfo)
 
  Try
 Call ValidaDados(objTipoTreinamentoInfo)

@@ -819,7 +819,7 @@ End Class
 
 	#Region "AddNew(n-Tier)"
 '####### V.2.6
-	Public Sub AddNew(objTipologiaProducaoInfo As TipologiaProducaoInfo)
+	Public Overloads Sub AddNew(objTipologiaProducaoInfo As TipologiaProducaoInfo)
 		Try
 			ValidaDados(objTipologiaProducaoInfo)
 			' Before adding a row, the copy in memory is searched by primary key. If the key is

@@ -661,7 +661,7 @@ Public MustInherit Class _TransfAlmoxCentral
 
         Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, _
                                          ByVal ColumnParameter As UAUADODB.Parameter, _
-                                         Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Eq) As JoinCondition
+                                         Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition
 
             Dim ColumnName As String
 

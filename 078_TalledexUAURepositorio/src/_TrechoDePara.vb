@@ -881,7 +881,7 @@ End Class
 		Me._joinparameter.JoinConditions.Clear()
 	End Sub
 	
-	Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Es) As JoinCondition
+	Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition
 		Dim jc As JoinCondition
 		
 		Dim key As String

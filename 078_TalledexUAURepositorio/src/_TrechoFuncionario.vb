@@ -1017,7 +1017,7 @@ Public MustInherit Class _TrechoFuncionario
     ''' Validates, then selects the row to fill. When rows are loaded and one already has the same
     ''' key, that row is overwritten instead of a duplicate being added.
     ''' </summary>
-    Public Sub AddNew(objTrechoFuncionarioInfo As TrechoFuncionarioInfo)
+    Public Overloads Sub AddNew(objTrechoFuncionarioInfo As TrechoFuncionarioInfo)
 
         Try
 

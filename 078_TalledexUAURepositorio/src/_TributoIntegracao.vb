@@ -949,7 +949,7 @@ Exit Sub
     ''' Puts the info object's values on a row of the loaded set. The row is either an existing
     ''' row with the same key or a new one.
     ''' </summary>
-    Public Sub AddNew(ByVal objTributoIntegracaoInfo As TributoIntegracaoInfo)
+    Public Overloads Sub AddNew(ByVal objTributoIntegracaoInfo As TributoIntegracaoInfo)
         Try
             ' Validation runs before any row is added or the cursor is moved, so a missing
             ' CodPgto_tri leaves the loaded rows as they were.

@@ -430,7 +430,7 @@ Public MustInherit Class _Unidade
 		End Try
 	End Sub
 
-	Public Sub AddNew(objUnidadeInfo As UnidadeInfo)
+	Public Overloads Sub AddNew(objUnidadeInfo As UnidadeInfo)
 		Try
 			ValidaDados(objUnidadeInfo)
 

@@ -2159,7 +2159,7 @@ Public MustInherit Class _UnidadeProprietario
 		''' same key. A match is overwritten in place instead of adding a second row with that
 		''' key. An empty recordset always gets a new row.
 		''' </summary>
-		Public Sub AddNew(ByVal objUnidadeProprietarioInfo As UnidadeProprietarioInfo)
+		Public Overloads Sub AddNew(ByVal objUnidadeProprietarioInfo As UnidadeProprietarioInfo)
 
 			Try
 

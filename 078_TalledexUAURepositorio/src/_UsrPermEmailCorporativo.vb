@@ -922,7 +922,7 @@ Private Sub ValidaDadosNotNull(ByVal objUsrPermEmailCorporativoInfo As UsrPermEm
 
     End Sub
 
-    Public Sub AddNew(ByVal objUsrPermEmailCorporativoInfo As UsrPermEmailCorporativoInfo)
+    Public Overloads Sub AddNew(ByVal objUsrPermEmailCorporativoInfo As UsrPermEmailCorporativoInfo)
         Try
 
             ' Validation runs before any row is added, so an invalid object leaves the

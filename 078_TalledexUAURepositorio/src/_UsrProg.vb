@@ -1093,7 +1093,7 @@ Private Sub ValidaDadosNotNull(ByVal objUsrProgInfo as UsrProgInfo)
     End Try
 End Sub
 
-Public Sub AddNew(ByVal objUsrProgInfo as UsrProgInfo)
+Public Overloads Sub AddNew(ByVal objUsrProgInfo as UsrProgInfo)
     
     
     Try

@@ -855,7 +855,7 @@ Public MustInherit Class _UsuarioPendenteUauWeb
 
 #Region "AddNew Manual"
 
-    Public Sub AddNew(objUsuarioPendenteUauWebInfo As UsuarioPendenteUauWebInfo)
+    Public Overloads Sub AddNew(objUsuarioPendenteUauWebInfo As UsuarioPendenteUauWebInfo)
         Try
             ValidaDados(objUsuarioPendenteUauWebInfo)
 

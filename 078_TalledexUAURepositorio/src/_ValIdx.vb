@@ -1301,7 +1301,7 @@ Public MustInherit Class _ValIdx
     ''' Fills the current row from objValIdxInfo, adding a row only when the key is not already
     ''' loaded.
     ''' </summary>
-    Public Sub AddNew(ByVal objValIdxInfo As ValIdxInfo)
+    Public Overloads Sub AddNew(ByVal objValIdxInfo As ValIdxInfo)
         Try
             ValidaDados(objValIdxInfo)
 

@@ -2327,7 +2327,7 @@ Public Overridable Property s_PercentualJuros_vcf As String
 	''' happens whenever nothing is loaded. Id_vcf is never copied because the database assigns
 	''' it on insert.
 	''' </summary>
-	Public Sub AddNew(ByVal objVendaCarteiraFIDCInfo As VendaCarteiraFIDCInfo)
+	Public Overloads Sub AddNew(ByVal objVendaCarteiraFIDCInfo As VendaCarteiraFIDCInfo)
 
 		Try
 

@@ -2522,7 +2522,7 @@ Public MustInherit Class _VendaCarteiraProcPag
 	''' ExceptionValoresInvalidos is thrown. It then fills either a matching existing row or a new
 	''' row from the info object.
 	''' </summary>
-	Public Sub AddNew(objVendaCarteiraProcPagInfo As VendaCarteiraProcPagInfo)
+	Public Overloads Sub AddNew(objVendaCarteiraProcPagInfo As VendaCarteiraProcPagInfo)
 		Try
 			ValidaDados(objVendaCarteiraProcPagInfo)
 

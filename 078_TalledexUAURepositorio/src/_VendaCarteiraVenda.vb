@@ -1067,7 +1067,7 @@ End Sub
     ''' Updates the in-memory row when one with the same key already exists, and adds a new row
     ''' otherwise. Nothing is written to the database here.
     ''' </summary>
-    Public Sub AddNew(ByVal objVendaCarteiraVendaInfo As VendaCarteiraVendaInfo)
+    Public Overloads Sub AddNew(ByVal objVendaCarteiraVendaInfo As VendaCarteiraVendaInfo)
         Try
 
             'Valida dados da Info

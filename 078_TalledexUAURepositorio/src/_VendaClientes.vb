@@ -1270,7 +1270,7 @@ Public MustInherit Class _VendaClientes
 		End Try
 	End Sub
 
-	Public Sub AddNew(ByVal objVendaClientesInfo As VendaClientesInfo)
+	Public Overloads Sub AddNew(ByVal objVendaClientesInfo As VendaClientesInfo)
 
 		Try
 

@@ -1972,7 +1972,7 @@ Public MustInherit Class _VendaDescontoImpostoHist
 
 #Region "Métodos"
 
-    Public Sub AddNew(ByVal objVendaDescontoImpostoHistInfo As VendaDescontoImpostoHistInfo)
+    Public Overloads Sub AddNew(ByVal objVendaDescontoImpostoHistInfo As VendaDescontoImpostoHistInfo)
         Try
 
             ValidaDados(objVendaDescontoImpostoHistInfo)

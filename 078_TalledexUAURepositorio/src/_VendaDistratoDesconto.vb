@@ -589,7 +589,7 @@ Public MustInherit Class _VendaDistratoDesconto
 	''' <summary>
 	''' Adds a row from an info, or overwrites the loaded row that has the same key.
 	''' </summary>
-	Public Sub AddNew(ByVal objVendaDistratoDescontoInfo As VendaDistratoDescontoInfo)
+	Public Overloads Sub AddNew(ByVal objVendaDistratoDescontoInfo As VendaDistratoDescontoInfo)
 
 		Try
 

@@ -745,7 +745,7 @@ Public MustInherit Class _VendaDistratoParc
     ''' that row is overwritten; otherwise a new row is added. With no rows loaded, a new row is
     ''' always added. The cursor is left on the written row.
     ''' </summary>
-    Public Sub AddNew(ByVal objVendaDistratoParcInfo As VendaDistratoParcInfo)
+    Public Overloads Sub AddNew(ByVal objVendaDistratoParcInfo As VendaDistratoParcInfo)
         Try
 
             ValidaDados(objVendaDistratoParcInfo)

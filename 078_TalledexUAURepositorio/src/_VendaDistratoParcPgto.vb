@@ -1296,7 +1296,7 @@ Public MustInherit Class _VendaDistratoParcPgto
 #End Region
 
 #Region "Adiciona Infos"
-    Public Sub AddNew(objVendaDistratoParcPgtoInfo As VendaDistratoParcPgtoInfo)
+    Public Overloads Sub AddNew(objVendaDistratoParcPgtoInfo As VendaDistratoParcPgtoInfo)
         ' ValidaDados runs before any row is searched or added, so an info that fails
         ' validation leaves the loaded rows unchanged.
         Try

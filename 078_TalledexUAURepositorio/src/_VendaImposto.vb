@@ -1459,7 +1459,7 @@ Public MustInherit Class _VendaImposto
     ''' search ends at EOF or nothing is loaded. RowCount is used as a condition, so any non-zero
     ''' count counts as True.
     ''' </summary>
-    Public Sub AddNew(objVendaImpostoInfo As VendaImpostoInfo)
+    Public Overloads Sub AddNew(objVendaImpostoInfo As VendaImpostoInfo)
 
         Try
 

@@ -1518,7 +1518,7 @@ End Sub
     ''' Validates, then either reuses the loaded row with the same primary key or appends a new row.
     ''' All columns are then copied from objVendaImpostoHistInfo.
     ''' </summary>
-    Public Sub AddNew(ByVal objVendaImpostoHistInfo As VendaImpostoHistInfo)
+    Public Overloads Sub AddNew(ByVal objVendaImpostoHistInfo As VendaImpostoHistInfo)
         Try
             ValidaDados(objVendaImpostoHistInfo)
 

@@ -387,7 +387,7 @@ Public MustInherit Class _VendasBloqManut
         End Try
     End Sub
 
-    Public Sub AddNew(ByVal objVendasBloqManutInfo As VendasBloqManutInfo)
+    Public Overloads Sub AddNew(ByVal objVendasBloqManutInfo As VendasBloqManutInfo)
         Try
 
             ValidaDados(objVendasBloqManutInfo)

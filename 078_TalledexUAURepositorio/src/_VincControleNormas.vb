@@ -1097,7 +1097,7 @@ Public MustInherit Class _VincControleNormas
 		End Try
 	End Sub
 	
-	Public Sub AddNew(ByVal objVincControleNormasInfo As VincControleNormasInfo)
+	Public Overloads Sub AddNew(ByVal objVincControleNormasInfo As VincControleNormasInfo)
 		Try 
 			
 			

@@ -1219,7 +1219,7 @@ Public MustInherit Class _VincProcVendaDistratoAvulso
 
 #Region "Métodos com validação chamando Métodos sem validação"
 
-    Public Sub AddNew(ByVal objVincProcVendaDistratoAvulsoInfo As VincProcVendaDistratoAvulsoInfo)
+    Public Overloads Sub AddNew(ByVal objVincProcVendaDistratoAvulsoInfo As VincProcVendaDistratoAvulsoInfo)
         Try
             Me.ValidaDados(objVincProcVendaDistratoAvulsoInfo)
 

@@ -1594,7 +1594,7 @@ Public MustInherit Class _VinculoAdiantamentoComissao
 
 	End Sub
 
-	Public Sub AddNew(objVinculoAdiantamentoComissaoInfo As VinculoAdiantamentoComissaoInfo)
+	Public Overloads Sub AddNew(objVinculoAdiantamentoComissaoInfo As VinculoAdiantamentoComissaoInfo)
 		Try
 			' Validation runs before any row is added or moved to, so a missing required field
 			' leaves the loaded rows untouched.

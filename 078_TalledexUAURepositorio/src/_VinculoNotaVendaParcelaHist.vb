@@ -637,7 +637,7 @@ Public MustInherit Class _VinculoNotaVendaParcelaHist
     ''' with the same Num_vnvp exists, that row is overwritten in place instead of a second one
     ''' being added. Num_vnvp itself is never assigned here, because it is the identity.
     ''' </summary>
-    Public Sub AddNew(ByVal objVinculoNotaVendaParcelaHistInfo As VinculoNotaVendaParcelaHistInfo)
+    Public Overloads Sub AddNew(ByVal objVinculoNotaVendaParcelaHistInfo As VinculoNotaVendaParcelaHistInfo)
         Dim objCloneVinculoNotaVendaParcelaHistInfo As VinculoNotaVendaParcelaHistInfo
 
         Try

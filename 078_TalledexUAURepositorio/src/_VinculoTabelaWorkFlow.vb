@@ -312,7 +312,7 @@ Public MustInherit Class _VinculoTabelaWorkFlow
     ''' being added. With an empty set a new row is always added. The fields are then written to
     ''' whichever row is current.
     ''' </summary>
-    Public Sub AddNew(ByVal objVinculoTabelaWorkFlowInfo As VinculoTabelaWorkFlowInfo)
+    Public Overloads Sub AddNew(ByVal objVinculoTabelaWorkFlowInfo As VinculoTabelaWorkFlowInfo)
         Try
             ValidaDados(objVinculoTabelaWorkFlowInfo)
             If RowCount <> 0 Then

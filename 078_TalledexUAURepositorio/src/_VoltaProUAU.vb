@@ -1700,7 +1700,7 @@ Public MustInherit Class _VoltaProUAU
 	''' here. If a row with the same key is already loaded, that row is overwritten instead of a
 	''' duplicate being added.
 	''' </summary>
-	Public Sub AddNew(ByVal objVoltaProUAUInfo As VoltaProUAUInfo)
+	Public Overloads Sub AddNew(ByVal objVoltaProUAUInfo As VoltaProUAUInfo)
 		Try
 			ValidaDados(objVoltaProUAUInfo)
 			If (MyBase.RowCount <> 0)

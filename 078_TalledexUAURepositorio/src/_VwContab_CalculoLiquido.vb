@@ -3434,7 +3434,7 @@ Public MustInherit Class _VwContab_CalculoLiquido
 	''' Fills the current row, new or found by key, from an Info object. It only changes the
 	''' loaded rows; it does not write to the database.
 	''' </summary>
-	Public Sub AddNew(ByVal objVwContab_CalculoLiquidoInfo As VwContab_CalculoLiquidoInfo)
+	Public Overloads Sub AddNew(ByVal objVwContab_CalculoLiquidoInfo As VwContab_CalculoLiquidoInfo)
 		Try
 			' Validation runs before any row is added or moved to, so a rejected Info leaves
 			' the loaded rows and cursor untouched.

@@ -1369,7 +1369,7 @@ Inherits SqlClientEntity
     ''' Adds or overwrites a row from an info object. The row is chosen by primary key, and the
     ''' cursor is left on it.
     ''' </summary>
-    Public Sub AddNew(objVwContab_DecimoTerceiroLiquidoInfo As VwContab_DecimoTerceiroLiquidoInfo)
+    Public Overloads Sub AddNew(objVwContab_DecimoTerceiroLiquidoInfo As VwContab_DecimoTerceiroLiquidoInfo)
         Try
             ' Validation runs before any row is added or positioned. Invalid input therefore
             ' leaves the recordset untouched.

@@ -1462,7 +1462,7 @@ Public MustInherit Class _Webhook
 	''' are loaded and one matches the key, that row is overwritten in place. Otherwise a new row is
 	''' added.
 	''' </summary>
-	Public Sub AddNew(objWebhookInfo as WebhookInfo)
+	Public Overloads Sub AddNew(objWebhookInfo as WebhookInfo)
 		Try
 
 			ValidaDados(objWebhookInfo)

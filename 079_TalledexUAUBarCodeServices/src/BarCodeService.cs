@@ -1,6 +1,6 @@
 using Talledex.UAU.BarCode.Services.Interfaces;
 using Talledex.UAU.GerenciadorArquivos.PDFs;
-using Talledex.UAU.Helpers.Sistema.UAUInfra;
+using static Talledex.UAU.Helpers.Sistema.UAUInfra;
 using Talledex.UAU.Injector.Clientes;
 using System;
 using System.Collections.Generic;

@@ -13,7 +13,6 @@ Imports Talledex.UAU.Comp.Comum
 
 Namespace Boletos
 
-    <System.Runtime.InteropServices.ClassInterface(System.Runtime.InteropServices.ClassInterfaceType.None)>
     <ComClass()>
     Partial Public Class GerBoleto : Implements IDisposable
         Const BancoItau As Short = 341

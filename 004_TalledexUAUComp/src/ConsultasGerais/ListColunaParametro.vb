@@ -5,7 +5,6 @@ Namespace ConsultasGerais
 ''' Typed list of ColunaTipoParametro exposed to COM. It holds no state beyond the inner List, whose
 ''' rules for order, duplicates and Nothing apply unchanged.
 ''' </summary>
-<ClassInterface(ClassInterfaceType.None)> _
 <ComClass()> _
 Public Class ListColunaParametro
     Implements IList(Of ColunaTipoParametro)

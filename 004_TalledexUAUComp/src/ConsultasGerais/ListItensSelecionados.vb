@@ -5,7 +5,6 @@ Namespace ConsultasGerais
 ''' COM-exposed list of ItemSelecionado. Items keep insertion order unless Insert places them
 ''' elsewhere, and duplicates are kept.
 ''' </summary>
-<ClassInterface(ClassInterfaceType.None)> _
 <ComClass()> _
 Public Class ListItensSelecionados
     Implements IList(Of ItemSelecionado)

@@ -5,7 +5,6 @@ Namespace ConsultasGerais
 ''' COM-visible typed list of Parametroconsulta. Each implemented member forwards to the inner List,
 ''' so order, duplicates and Nothing entries follow List(Of T) rules.
 ''' </summary>
-<ClassInterface(ClassInterfaceType.None)> _
 <ComClass()> _
 Public Class ListParametroConsulta
     Implements IList(Of Parametroconsulta)

@@ -9,7 +9,6 @@ Namespace ImportaDados
 ''' <summary>
 ''' The class is registered for COM use, so its public members form part of that interface.
 ''' </summary>
-<System.Runtime.InteropServices.ClassInterface(System.Runtime.InteropServices.ClassInterfaceType.None)> _
 <ComClass()> _
 Public Class GerPessoasImpDados
 

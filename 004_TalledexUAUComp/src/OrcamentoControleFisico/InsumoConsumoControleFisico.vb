@@ -7,7 +7,6 @@ Namespace OrcamentoControleFisico
     ''' legacy clients bind to. No setter validates anything: negative quantities, Nothing strings
     ''' and any TipoControle value are all accepted as given.
     ''' </summary>
-    <ClassInterface(ClassInterfaceType.None)>
     <ComClass()>
     Public Class InsumoConsumoControleFisico
 

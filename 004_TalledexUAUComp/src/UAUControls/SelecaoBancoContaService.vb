@@ -302,5 +302,40 @@ Namespace UAUControls
          Return MyBase.ObtenhaLayoutTelaDesktop(nomeDoControle, nomeDoFormulario, usuario)
       End Function
 
+      ''' <summary>
+      ''' Todas as contas do usuário, sem filtro.
+      ''' </summary>
+      Public Function ObtenhaDados(usuario As String) As Object Implements IUAUControlsService.ObtenhaDados
+         Return ObtenhaDados(usuario, CObj(Nothing))
+      End Function
+
+      ''' <summary>
+      ''' A seleção de banco conta não filtra pela empresa ativa por este caminho: devolve as
+      ''' contas do usuário como ObtenhaDados(usuario).
+      ''' </summary>
+      Public Function ObtenhaDados(usuario As String, empresaAtiva As Short) As Object Implements IUAUControlsService.ObtenhaDados
+         Return ObtenhaDados(usuario)
+      End Function
+
+      ''' <summary>
+      ''' Códigos (empresa|banco/conta) de todas as contas do usuário, separados por SEPARADOR.
+      ''' </summary>
+      Public Function ObtenhaTodas(usuario As Object) As String Implements IUAUControlsService.ObtenhaTodas
+         Dim contas As UAUADODB.Recordset = ObtenhaDados(CStr(usuario))
+         Dim codigos As New List(Of String)
+         Do While Not contas.EOF
+            codigos.Add(CStr(contas.Fields("codigo").Value))
+            contas.MoveNext()
+         Loop
+         Return ConverteContasEmString(codigos)
+      End Function
+
+      ''' <summary>
+      ''' O carregamento automático de obras não se aplica à seleção de banco conta.
+      ''' </summary>
+      Public Function ObtenhaConfiguracaoCarregamentoAutomaticoObra(usuario As String) As Integer Implements IUAUControlsService.ObtenhaConfiguracaoCarregamentoAutomaticoObra
+         Return 0
+      End Function
+
    End Class
 End Namespace

@@ -118,5 +118,28 @@ Namespace UAUControls
             Return MyBase.ObtenhaLayoutTelaDesktop(nomeDoControle, nomeDoFormulario, usuario)
         End Function
 
+        ' A seleção de data monta suas opções a partir de EnumUAUControls.opcaoSelecaoData e não
+        ' lista dados do banco: os membros abaixo não têm o que devolver.
+
+        Public Function ObtenhaDados(usuario As String) As Object Implements IUAUControlsService.ObtenhaDados
+            Return Nothing
+        End Function
+
+        Public Function ObtenhaDados(usuario As String, empresaAtiva As Short) As Object Implements IUAUControlsService.ObtenhaDados
+            Return Nothing
+        End Function
+
+        Public Function ObtenhaDados(usuario As String, parametros As Object) As Object Implements IUAUControlsService.ObtenhaDados
+            Return Nothing
+        End Function
+
+        Public Function ObtenhaTodas(usuario As Object) As String Implements IUAUControlsService.ObtenhaTodas
+            Return String.Empty
+        End Function
+
+        Public Function ObtenhaConfiguracaoCarregamentoAutomaticoObra(usuario As String) As Integer Implements IUAUControlsService.ObtenhaConfiguracaoCarregamentoAutomaticoObra
+            Return 0
+        End Function
+
     End Class
 End Namespace

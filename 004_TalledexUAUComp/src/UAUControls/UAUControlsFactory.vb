@@ -2,7 +2,6 @@ Imports System.Runtime.InteropServices
 Imports Talledex.UAU.Comp.UAUControls
 
 Namespace UAUControls
-    <ClassInterface(ClassInterfaceType.None)>
     <ComClass()>
     Public Class UAUControlsFactory
 

@@ -14,7 +14,6 @@ Namespace DevolucaoDeMaterial
     ''' message. Exceptions from data access are rethrown with Throw, which keeps the original stack
     ''' trace.
     ''' </summary>
-    <ClassInterface(ClassInterfaceType.None)>
     <ComClass()>
     Public Class ValidacaoDevolucaoMaterial
 

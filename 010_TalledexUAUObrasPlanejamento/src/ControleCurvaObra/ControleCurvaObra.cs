@@ -15,7 +15,7 @@ using System.Linq;
 using System.Text;
 using System.Text.RegularExpressions;
 using Talledex.UAU.Helpers.Sistema;
-using Talledex.UAU.Helpers.Sistema.UAUInfra;
+using static Talledex.UAU.Helpers.Sistema.UAUInfra;
 
 namespace Talledex.UAU.Obras.Planejamento.ControleCurvaObra
 {

@@ -7,7 +7,6 @@ Namespace ChartControlUAU
 ''' <summary>
 ''' A single chart point made of an argument label and its numeric value, usable from COM.
 ''' </summary>
-<ClassInterface(ClassInterfaceType.None)>
 <Microsoft.VisualBasic.ComClass>
 Public Class PontoGrafico
     Private argumentoValue As String

@@ -25,7 +25,7 @@ Namespace ChartControlUAU
         Private nomeValue As String
         Private tituloEixoValue As String
         Private dataSourceValue As UAUADODB.Recordset
-        Private tipoSerieValue As Talledex.UAU.UAU_Comp.DX.ConfigGrafico.TipoSerie
+        Private tipoSerieValue As ConfigGrafico.TipoSerie
         Private escalaArgumentoValue As TipoEscala
         Private escalaValorValue As TipoEscala
         Private argumentoValue As String
@@ -65,11 +65,11 @@ Namespace ChartControlUAU
             End Set
         End Property
 
-        Public Property TipoSerie As Talledex.UAU.UAU_Comp.DX.ConfigGrafico.TipoSerie
+        Public Property TipoSerie As ConfigGrafico.TipoSerie
             Get
                 Return tipoSerieValue
             End Get
-            Set(value As Talledex.UAU.UAU_Comp.DX.ConfigGrafico.TipoSerie)
+            Set(value As ConfigGrafico.TipoSerie)
                 tipoSerieValue = value
             End Set
         End Property
@@ -179,7 +179,7 @@ Namespace ChartControlUAU
         ''' unchanged, so the caller has to use the returned object.
         ''' </summary>
         <Runtime.InteropServices.ComVisible(True)>
-        Public Function Configurar(nome As String, tituloEixo As String, tipoSerie As Talledex.UAU.UAU_Comp.DX.ConfigGrafico.TipoSerie,
+        Public Function Configurar(nome As String, tituloEixo As String, tipoSerie As ConfigGrafico.TipoSerie,
                                     escalaArgumento As TipoEscala, argumento As String, escalaValorArgumento As TipoEscala,
                                     valorArgumento As String, rs As UAUADODB.Recordset, pontoLegenda As ConfigGrafico.TipoPonto,
                                     pontoSerie As ConfigGrafico.TipoPonto, Optional formatoValor As ConfigGrafico.FormatoValor = ConfigGrafico.FormatoValor.Valor, Optional precisao As Integer = 0) As SerieGrafico
@@ -192,7 +192,7 @@ Namespace ChartControlUAU
         ''' assigned the other way round below, so keep the two in step when changing the signature.
         ''' formatoValorLegenda and PontoSerie are not set here and keep their defaults.
         ''' </summary>
-        Public Sub New(nome As String, tituloEixo As String, tipoSerie As Talledex.UAU.UAU_Comp.DX.ConfigGrafico.TipoSerie,
+        Public Sub New(nome As String, tituloEixo As String, tipoSerie As ConfigGrafico.TipoSerie,
                                     escalaArgumento As TipoEscala, argumento As String, escalaValorArgumento As TipoEscala,
                                     valorArgumento As String, rs As Object, pontoLegenda As ConfigGrafico.TipoPonto,
                                     pontoSerie As ConfigGrafico.TipoPonto, formatoValor As ConfigGrafico.FormatoValor, precisao As Integer)

@@ -12,7 +12,6 @@ Imports Talledex.UAU.WUI.Eventos
 
 Namespace NovidadesVersao
 
-    <ClassInterface(ClassInterfaceType.None)>
     <ComClass()>
     Public Class ViewNovidadeVersao
         Implements IDisposable

@@ -74,7 +74,7 @@ Public Class QRCode
     ''' <param name="height"></param>
     ''' <returns></returns>
     ''' <remarks></remarks>
-    Public Function CreateQRCodeImagePNGFromTextToBase64(url As String, width As Integer, height As Integer, Optional resolucao As Integer = 96) As String
+    Public Function CreateQRCodeImagePNGFromTextToBase64(url As String, width As Integer, height As Integer, Optional resolucao As Integer = 96) As String Implements IUAUImage.CreateQRCodeImagePNGFromTextToBase64
         Dim imageBase64 As String
         Dim resultado As DevExpress.XtraEditors.BarCodeControl = CreateQRCodeBarCode(url, width, height)
         ' The image is exported at resolucao dpi, with 96 as the default, then written to a stream
@@ -98,7 +98,7 @@ Public Class QRCode
     ''' <param name="height"></param>
     ''' <returns></returns>
     ''' <remarks></remarks>
-    Public Function CreateQRCodeImageFromText(url As String, width As Integer, height As Integer, Optional resolucao As Integer = 96) As Image
+    Public Function CreateQRCodeImageFromText(url As String, width As Integer, height As Integer, Optional resolucao As Integer = 96) As Image Implements IUAUImage.CreateQRCodeImageFromText
         Dim resultado As DevExpress.XtraEditors.BarCodeControl = CreateQRCodeBarCode(url, width, height)
         Return resultado.ExportToImage(System.Drawing.Imaging.ImageFormat.Png, resolucao)
 

@@ -5,7 +5,6 @@ Namespace Utilitarios
 ''' <summary>
 ''' Classe para tratar operações com ExpressaoRegular
 ''' </summary>
-<ClassInterface(ClassInterfaceType.None)>
 <ComVisible(True), ComClass("8D85AC8F-B8E8-4B30-AF4E-1F87974E1984", "CB95622A-B321-45AE-BAF8-49C188D939F6", "EB9F3281-6FE3-4C66-B4C7-57E42CC13D1E")>
 Public Class ExpressaoRegular
 

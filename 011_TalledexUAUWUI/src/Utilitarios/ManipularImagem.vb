@@ -8,7 +8,6 @@ Namespace Utilitarios
   ''' <summary>
   ''' Classe para manipular imagens, como CAPTCHA
   ''' </summary>
-  <ClassInterface(ClassInterfaceType.None)>
   <ComVisible(True), ComClass("568217F6-BC1A-4996-A71A-CAC752CB8066", "0706792C-20F3-40B9-9A44-6C00A9FD7641", "EA92A58D-1777-4B49-ADC5-F44DA75F21C4")>
 Public Class ManipularImagem
     ''' <summary>

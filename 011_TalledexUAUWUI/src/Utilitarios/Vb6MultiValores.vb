@@ -4,7 +4,7 @@ Namespace Utilitarios
   ''' <summary>
   ''' Ordered string list for COM callers; duplicates are kept as added.
   ''' </summary>
-  <ClassInterface(ClassInterfaceType.None), ComClass("d662a7c3-60fc-46ec-9696-80d5b564b579", "50ea99d9-5c7f-4234-b5f0-b799e0b41496", "18afb6a6-3f78-4375-adb9-554de188ee5c")> Public Class Vb6MultiValores
+  <ComClass("d662a7c3-60fc-46ec-9696-80d5b564b579", "50ea99d9-5c7f-4234-b5f0-b799e0b41496", "18afb6a6-3f78-4375-adb9-554de188ee5c")> Public Class Vb6MultiValores
 
     Private ListaValores As New List(Of String)
 

@@ -1,7 +1,6 @@
 Imports System.Runtime.InteropServices
 
 Namespace Classes
-<ClassInterface(ClassInterfaceType.None)> _
 <ComClass()> _
 Public Class CodigoStatus
 

@@ -9,7 +9,6 @@ Namespace Classes
 ''' Collects remittance keys, then writes one comment per sale listing the slips found for those
 ''' keys.
 ''' </summary>
-<ClassInterface(ClassInterfaceType.None)> _
 <ComClass()> _
 Public Class ComentarioRemessa
     Implements IDisposable

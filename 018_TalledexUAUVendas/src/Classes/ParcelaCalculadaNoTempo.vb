@@ -6,7 +6,6 @@ Namespace Classes
 ''' Read-only holder for an installment calculation result; values are set only through the
 ''' constructor.
 ''' </summary>
-<ClassInterface(ClassInterfaceType.None)> _
 <ComClass()> _
 Public Class ParcelaCalculadaNoTempo
     Implements IDisposable

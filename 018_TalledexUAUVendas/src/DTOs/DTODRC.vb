@@ -5,7 +5,7 @@ Namespace DTOs
 ''' Payment record for a financed property contract, exposed to COM through ComClass. No property
 ''' validates or normalises the value it is given.
 ''' </summary>
-<ClassInterface(ClassInterfaceType.None),Microsoft.VisualBasic.ComClass()>
+<Microsoft.VisualBasic.ComClass()>
 Public Class DTODrc
     Implements IDisposable
 

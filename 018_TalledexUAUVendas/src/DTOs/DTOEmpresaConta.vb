@@ -1,5 +1,4 @@
 Namespace DTOs
-<System.Runtime.InteropServices.ClassInterface(System.Runtime.InteropServices.ClassInterfaceType.None)>
 <Microsoft.VisualBasic.ComClass()>
 Public Class DTOEmpresaConta
     Implements IDisposable

@@ -8,7 +8,6 @@ Namespace Enumeradores
 ''' Holds only nested enums. Their numeric values are the contract with callers and with serialized
 ''' data, so the number of an existing member must not change.
 ''' </summary>
-<ClassInterface(ClassInterfaceType.None)> _
 <ComClass()> _
 Public Class EnumeradoresVenda
 

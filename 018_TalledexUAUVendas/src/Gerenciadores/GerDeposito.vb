@@ -1,7 +1,6 @@
 Imports UAU.Comp
 
 Namespace Gerenciadores
-<System.Runtime.InteropServices.ClassInterface(System.Runtime.InteropServices.ClassInterfaceType.None)> _
 <Microsoft.VisualBasic.ComClass()> _
 Public Class GerDeposito
 

@@ -4,7 +4,6 @@ Imports UAU.Helpers
 Imports UAU.Helpers.Utils
 
 Namespace Gerenciadores
-<ClassInterface(ClassInterfaceType.None)>
 <ComClass()>
 Public Class GerImportacao
 

@@ -77,7 +77,7 @@ namespace VelraVio.Controller
                     // Everything before "=" is kept and the value becomes True for a Beta build,
                     // False otherwise. A line without "=" gives IndexOf -1 and Substring throws,
                     // which the catch reports.
-                    var novo = ArquivoOriginal[index].Substring(0, resultado) + string.Format("= {0}", CompiladorHelpers.SISTEMA_TipoCompilacaoDRADEVIO == TipoCompilacaoDRADEVIO.Beta ? "True" : "False");
+                    var novo = ArquivoOriginal[index].Substring(0, resultado) + string.Format("= {0}", CompiladorHelpers.SISTEMA_TipoCompilacaoUAU == TipoCompilacaoUAU.Beta ? "True" : "False");
                     ArquivoOriginal[index] = novo;
                 }
             }

@@ -3,8 +3,6 @@ using System.Collections.Generic;
 using System.Linq;
 using System.Threading;
 using System.Threading.Tasks;
-using VelraVio.Common;
-using VelraVio.Models;
 
 namespace VelraVio.Controller
 {
@@ -116,7 +114,7 @@ namespace VelraVio.Controller
                         lock (CompiladorHelpers.SISTEMA_AtualizadorBas)
                         {
                             CompiladorHelpers.SISTEMA_AtualizadorBas.AtualizarConstantes();
-                            CompiladorHelpers.SISTEMA_AtualizadorBas.AtualizarVersaoUAU();
+                            CompiladorHelpers.SISTEMA_AtualizadorBas.AtualizarVersaoDRADEVIO();
                             CompiladorHelpers.SISTEMA_AtualizadorBas.GravarArquivo();
                         }
                         component.ArquivoModuloGravarProjeto();
@@ -173,7 +171,7 @@ namespace VelraVio.Controller
                         lock (CompiladorHelpers.SISTEMA_AtualizadorBas)
                         {
                             CompiladorHelpers.SISTEMA_AtualizadorBas.AtualizarConstantes();
-                            CompiladorHelpers.SISTEMA_AtualizadorBas.AtualizarVersaoUAU();
+                            CompiladorHelpers.SISTEMA_AtualizadorBas.AtualizarVersaoDRADEVIO();
                             CompiladorHelpers.SISTEMA_AtualizadorBas.GravarArquivo();
                         }
                         component.ArquivoModuloGravarProjeto();
@@ -262,7 +260,7 @@ namespace VelraVio.Controller
                     }
                     // In the shared batch's parameters, "@" is replaced by G or M depending on
                     // where projects are opened from.
-                    __Command = control.Parametros.Replace("@", CompiladorHelpers.SISTEMA_AbrirProjetoPor == PathOrigemFonteProjeto.Gerencia ? "G" : "M");
+                    __Command = control.Parametros.Replace("@", CompiladorHelpers.SISTEMA_AbrirProjetoPor == TipoAberturaProjeto.VBG ? "G" : "M");
                     __Process1 = ExecutorProcesso.ExecutarProcesso(TipoExecucao.CompiladorBat, __Command, string.Empty, true, "", true);
                 }
                 else

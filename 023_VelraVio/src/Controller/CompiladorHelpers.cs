@@ -11,7 +11,6 @@ using System.Text;
 using System.Threading.Tasks;
 using System.Windows.Forms;
 using VelraVio.Model;
-using VelraVio.Servicos;
 using VelraVio.Views;
 #endregion
 

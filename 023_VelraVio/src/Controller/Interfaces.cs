@@ -1,5 +1,5 @@
 using System.Windows.Forms;
-using VelraVio.ViewController;
+using static VelraVio.Controller.ViewController;
 
 namespace VelraVio.Controller
 {

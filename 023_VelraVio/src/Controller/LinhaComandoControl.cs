@@ -46,9 +46,9 @@ namespace VelraVio.Controller
                 // Flags are matched as substrings of the raw line, so they are case-sensitive and
                 // also match inside longer tokens.
                 if (CompiladorHelpers.SISTEMA_LinhaComando.IndexOf("/BETA") > -1)
-                    CompiladorHelpers.SISTEMA_TipoCompilacaoDRADEVIO = TipoCompilacaoDRADEVIO.Beta;
+                    CompiladorHelpers.SISTEMA_TipoCompilacaoUAU = TipoCompilacaoUAU.Beta;
                 else
-                    CompiladorHelpers.SISTEMA_TipoCompilacaoDRADEVIO = TipoCompilacaoDRADEVIO.Normal;
+                    CompiladorHelpers.SISTEMA_TipoCompilacaoUAU = TipoCompilacaoUAU.Normal;
 
                 if (CompiladorHelpers.SISTEMA_LinhaComando.IndexOf("/DEBUG") > -1)
                     CompiladorHelpers.SISTEMA_CompilarProjetoComo = TipoCompilacaoProjeto.Debug;

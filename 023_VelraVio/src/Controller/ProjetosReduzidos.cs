@@ -30,7 +30,7 @@ namespace VelraVio.Controller
             if (componente.OrigemJson == null || string.IsNullOrEmpty(componente.OrigemJson.LinhaReferencia) || componente.OrigemJson.Reduzido == null || componente.OrigemJson.Reduzido.Length == 0)
                 return;
 
-            if (CompiladorHelpers.SISTEMA_AbrirVB6Como == TipoAberturaVb6.Texto)
+            if (CompiladorHelpers.SISTEMA_AbrirVB6Como == TipoAberturaVB6.Reduzido)
                 AjustarReduzido(componente);
             else
                 AjustarCompleto(componente);

@@ -13,6 +13,11 @@ namespace VelraVio.Controller
         /// <summary>
         /// VBP
         /// </summary>
-        VBP = 1
+        VBP = 1,
+
+        /// <summary>
+        /// Name that other versions of the files give to VBG (the project group)
+        /// </summary>
+        PorGrupo = VBG
     }
 }

@@ -30,6 +30,12 @@ namespace VelraVio.Controller
         DLL,
 
         /// <summary>BAT</summary>
-        BAT
+        BAT,
+
+        /// <summary>Names that other versions of the files give to Indefinido.</summary>
+        Projeto = Indefinido,
+        Nenhum = Indefinido,
+        DESCONHECIDO = Indefinido,
+        Naoclassificado = Indefinido
     }
 }

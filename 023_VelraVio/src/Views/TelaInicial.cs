@@ -174,7 +174,7 @@ namespace VelraVio.Views
 
                 // Both radios of each pair are set explicitly so the screen matches the stored
                 // setting even when it differs from the designer default.
-                if (Controller.CompiladorHelpers.SISTEMA_TipoCompilacaoDRADEVIO == Controller.TipoCompilacaoDRADEVIO.Normal)
+                if (Controller.CompiladorHelpers.SISTEMA_TipoCompilacaoUAU == Controller.TipoCompilacaoUAU.Normal)
                 {
                     rdgVB6DRADEVIONormal.Checked = true;
                     rdgVB6DRADEVIOBeta.Checked = false;
@@ -549,11 +549,11 @@ namespace VelraVio.Views
                 }
                 else if (rdgVB6DRADEVIONormal.Name == controle.Name && rdgVB6DRADEVIONormal.Checked)
                 {
-                    Controller.CompiladorHelpers.SISTEMA_TipoCompilacaoDRADEVIO = Controller.TipoCompilacaoDRADEVIO.Normal;
+                    Controller.CompiladorHelpers.SISTEMA_TipoCompilacaoUAU = Controller.TipoCompilacaoUAU.Normal;
                 }
                 else if (rdgVB6DRADEVIOBeta.Name == controle.Name && rdgVB6DRADEVIOBeta.Checked)
                 {
-                    Controller.CompiladorHelpers.SISTEMA_TipoCompilacaoDRADEVIO = Controller.TipoCompilacaoDRADEVIO.Beta;
+                    Controller.CompiladorHelpers.SISTEMA_TipoCompilacaoUAU = Controller.TipoCompilacaoUAU.Beta;
                 }
                 else if (cbxCheckOutConfigJson.Name == controle.Name)
                 {

@@ -5,7 +5,7 @@ namespace Talledex.UAU.BoletoRegistroOnLine.Bibliotecas
     /// <summary>
     /// Formats values for bank payloads independently of the current culture's decimal separator.
     /// </summary>
-    public class ConversoesBoleto
+    public static class ConversoesBoleto
     {
         public static string ToString(DateTime data)
         {
@@ -22,12 +22,12 @@ namespace Talledex.UAU.BoletoRegistroOnLine.Bibliotecas
         /// Strips the decimal separator to give whole cents; 12.5 with width 10 and '0' gives
         /// "0000001250".
         /// </summary>
-        public static string ToStringPadLeft(Double valor, int totalWidth, char paddingChar)
+        public static string ToStringPadLeft(this Double valor, int totalWidth, char paddingChar)
         {
             return String.Format("{0:000}", String.Format("{0:0.00}", valor).Replace(",", "")).ToString().PadLeft(totalWidth, paddingChar);
         }
 
-        public static string ToStringPadLeft(string valor, int totalWidth, char paddingChar)
+        public static string ToStringPadLeft(this string valor, int totalWidth, char paddingChar)
         {
             return valor.ToString().PadLeft(totalWidth, paddingChar);
         }

@@ -11,7 +11,7 @@ namespace Talledex.UAU.Helpers.Extensoes
         /// <typeparam name="T">Tipo da enum que será transformada.</typeparam>
         /// <param name="value">Valor que será utilizado para transformar em uma enum.</param>
         /// <returns>Retorna a enum informada</returns>
-        public static T EnumConvert<T>(object value) where T : struct
+        public static T EnumConvert<T>(this object value) where T : struct
         {
             // Enum inputs are first reduced to their integer value, so converting between enum
             // types maps by number, not by name.

@@ -42,6 +42,10 @@ Namespace ParcelasTempProxy
         ''' </summary>
         Function PreencherDadosRelatorioCorFin(ByVal lngEmpresa As Integer, ByVal strObra As String, ByVal lngVenda As Integer, ByRef bytTipoIndice As Byte, ByVal dtmDataCalculo As Date, ByVal dtmDataDaVenda As Date, strDataFinanciamento As String, ByVal dblValorPreFinanciamento As Double, ByRef rsRel As Object) As Boolean
 
+        Sub MontaTabelaTemporariaAReceber(ByVal strEmpresaObra As String, ByVal blnReaj As Boolean, ByVal blnAntecipado As Boolean, ByVal strNomeTab As String, ByVal dtmDataReaj As Date, Optional ByVal dtmDataIni As Date = #12:00:00 AM#, Optional ByVal dtmDataFim As Date = #12:00:00 AM#, Optional ByVal blnSomaResiduo As Boolean = True, Optional ByVal bytQualData As Byte = 1, Optional ByVal strNumVenda As String = Nothing, Optional ByVal strNomeCliente As String = Nothing, Optional ByVal blnProUau As Boolean = False, Optional ByVal blnUsaDataProrrogacao As Boolean = False, Optional ByVal blnDtVenc As Boolean = False, Optional ByVal strFiltroComplementar As String = "", Optional ByVal bytPropostaVenda As Byte = 0)
+
+        Sub CalculaCorrecaoAtraso(ByRef dblValorCorrecaoAtr As Double, ByVal dtmDataRecebimento As Date, ByVal dtmDataVencimento As Date, ByVal dblValorParcela As Double, ByVal strIdxParc As String, ByVal strTipoIdx As String, ByVal blnComPlano As Boolean, ByVal VetPlanoIdx As XArray, ByVal intRetroagir As Short, ByVal intGrupoIdx As Short, ByVal intCarencia As Short, ByRef dblValorIdxCorrecaoAtr As Double, ByVal bytTpVldFer As Byte, ByVal intCodEmp As Short, ByVal strCodObr As String, ByVal blnCorrProRata As Boolean, ByVal bytTipoIdx As Byte, Optional ByRef vetCalculoDetalhado As XArray = Nothing, Optional ByVal blnCorrecaoCrescente As Boolean = False, Optional ByVal bytTipoCorrecao As Byte = 0, Optional ByVal blnCorrecaoAtrasoPerson As Boolean = False, Optional ByRef blnTemIndiceData As Boolean = False, Optional ByVal dtmBaseResiduo As Date = #12:00:00 AM#, Optional ByVal dtmPrimeiroReajuste As Date = #12:00:00 AM#)
+
     End Interface
 
 #End Region

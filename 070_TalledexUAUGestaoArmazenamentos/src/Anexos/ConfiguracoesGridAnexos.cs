@@ -10,7 +10,7 @@ namespace Talledex.UAU.GestaoArmazenamentos.Anexos
     using Talledex.UAU.Helpers.Execucao;
     using Talledex.UAU.Helpers.Extensoes;
     using Talledex.UAU.Helpers.Sistema;
-    using Talledex.UAU.Helpers.Sistema.UAUInfra;
+    using static Talledex.UAU.Helpers.Sistema.UAUInfra;
     using Talledex.UAU.Helpers.Sistema.UAUInfra.Consulta;
     using Talledex.UAU.Helpers.Sistema.UAUInfra.Core;
     using Talledex.UAU.Injector.Clientes;

@@ -9,7 +9,7 @@ using Talledex.UAU.GestaoArmazenamentos.Repositorios;
 using Talledex.UAU.Helpers.Execucao;
 using Talledex.UAU.Helpers.Extensoes;
 using Talledex.UAU.Helpers.Sistema;
-using Talledex.UAU.Helpers.Sistema.UAUInfra;
+using static Talledex.UAU.Helpers.Sistema.UAUInfra;
 using Talledex.UAU.Injector.Clientes;
 using Talledex.UAU.Repositorio;
 using Talledex.UAU.Seguranca.Impersonate;

@@ -7,7 +7,7 @@ using Talledex.UAU.GestaoArmazenamentos.Interfaces.Anexos;
 using Talledex.UAU.GestaoArmazenamentos.Interfaces.Configuracoes;
 using Talledex.UAU.Helpers.Extensoes;
 using Talledex.UAU.Helpers.Sistema;
-using Talledex.UAU.Helpers.Sistema.UAUInfra;
+using static Talledex.UAU.Helpers.Sistema.UAUInfra;
 using Talledex.UAU.Injector.Clientes;
 using Talledex.UAU.Seguranca.Impersonate;
 using System;

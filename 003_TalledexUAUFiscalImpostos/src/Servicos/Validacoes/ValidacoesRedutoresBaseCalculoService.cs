@@ -1,5 +1,5 @@
 using Talledex.UAU.Helpers.Sistema;
-using Talledex.UAU.Helpers.Sistema.UAUInfra;
+using static Talledex.UAU.Helpers.Sistema.UAUInfra;
 
 namespace Talledex.UAU.Fiscal.Impostos.Servicos.Validacoes
 {

@@ -6,8 +6,7 @@ Namespace DTOs.Cobrancas
     ''' instances are not interchangeable with the registration IArquivo. Dispose has an empty body:
     ''' the class holds only strings, and Dispose does not call GC.SuppressFinalize.
     ''' </summary>
-    <System.Runtime.InteropServices.ClassInterface(System.Runtime.InteropServices.ClassInterfaceType.None),
-     ComClass()>
+    <ComClass()>
     Public Class DTOArquivoEmissao
         Implements Dal.Interfaces.Dto.IArquivo
 

@@ -8,7 +8,6 @@ Namespace DTOs.Cobrancas
     ''' ClassInterfaceType.None stops the runtime from adding a second one. Renaming, removing or
     ''' reordering public members changes what existing COM callers bind to.
     ''' </summary>
-    <ClassInterface(ClassInterfaceType.None)>
     <ComClass()>
     Public Class DTORetornoCobDigital
         Implements IDTOConsultaCobBoletoDigital

@@ -5,7 +5,6 @@ Namespace Integracao.Cobrancas
     ''' The COM interface is generated from the public members, so renaming or reordering them
     ''' affects COM callers.
     ''' </summary>
-    <ClassInterface(ClassInterfaceType.None)>
     <ComClass()>
     Public Class RetornoCobBoletoIntermediarioDigital
         Implements Talledex.UAU.Dal.Interfaces.Dto.IResultadoIntermediarioDto

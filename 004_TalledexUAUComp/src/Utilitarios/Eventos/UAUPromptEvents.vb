@@ -3,7 +3,6 @@ Imports System.Runtime.InteropServices
 
 Namespace Utilitarios.Eventos
 <ComClass()> _
-<ClassInterface(ClassInterfaceType.None)> _
 Public Class UAUPromptEvents
 
 

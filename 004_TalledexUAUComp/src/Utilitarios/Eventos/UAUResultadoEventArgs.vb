@@ -2,7 +2,6 @@ Imports System.Runtime.InteropServices
 Imports Microsoft.VisualBasic.ComClass
 Namespace Utilitarios.Eventos
 <ComClass()> _
-<ClassInterface(ClassInterfaceType.None)> _
 Public Class UAUResultadoEventArgs
    Inherits EventArgs
 

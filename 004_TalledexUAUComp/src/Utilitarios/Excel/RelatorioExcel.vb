@@ -6,7 +6,6 @@ Imports System.Xml.Xsl
 Imports System.Xml.XPath
 
 Namespace Utilitarios.Excel
-<ClassInterface(ClassInterfaceType.None)> _
 <ComClass()> _
 Public Class RelatorioExcel
 

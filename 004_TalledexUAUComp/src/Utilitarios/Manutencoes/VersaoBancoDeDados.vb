@@ -1,7 +1,7 @@
 Imports Talledex.UAU.Repositorio
 
 Namespace Utilitarios.Manutencoes
-<System.Runtime.InteropServices.ClassInterface(System.Runtime.InteropServices.ClassInterfaceType.None), Global.Microsoft.VisualBasic.ComClass()>
+<Global.Microsoft.VisualBasic.ComClass()>
 Public Class VersaoBancoDeDados
     Private Info As HistoricoVersoesBDInfo
 

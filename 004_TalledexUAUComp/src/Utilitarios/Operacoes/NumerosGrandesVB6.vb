@@ -1,5 +1,5 @@
 Namespace Utilitarios.Operacoes
-<System.Runtime.InteropServices.ClassInterface(System.Runtime.InteropServices.ClassInterfaceType.None), Global.Microsoft.VisualBasic.ComClass()>
+<Global.Microsoft.VisualBasic.ComClass()>
 Public Class NumerosGrandesVB6
     Public Function SomarNumerosGrandes(ByVal numero1 As String, ByVal numero2 As String) As String
         Try

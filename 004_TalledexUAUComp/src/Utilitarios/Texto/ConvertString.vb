@@ -3,7 +3,7 @@ Imports System.Text
 Imports System.Text.RegularExpressions
 
 Namespace Utilitarios.Texto
-<System.Runtime.InteropServices.ClassInterface(System.Runtime.InteropServices.ClassInterfaceType.None), Global.Microsoft.VisualBasic.ComClass()>
+<Global.Microsoft.VisualBasic.ComClass()>
 Public Class ConvertString
     Implements IDisposable
 

@@ -7,7 +7,7 @@ using Talledex.UAU.Geral.AppService.Resources;
 using Talledex.UAU.Helpers.Comum;
 using Talledex.UAU.Helpers.Comum.Dictionarys;
 using Talledex.UAU.Helpers.Sistema;
-using Talledex.UAU.Helpers.Sistema.UAUInfra;
+using static Talledex.UAU.Helpers.Sistema.UAUInfra;
 using Talledex.UAU.Injector.Clientes;
 using Talledex.UAU.IntegracaoHCMConfig.Interfaces.PendenciaFinanceira;
 using Talledex.UAU.TeldeLin.HCM.Interfaces;

@@ -4,7 +4,7 @@ using Talledex.UAU.Geral.AppService.Enumeradores;
 using Talledex.UAU.Geral.AppService.Integracao.HCM.Interface;
 using Talledex.UAU.Geral.AppService.Integracao.PlanejamentoDeObra.Interface;
 using Talledex.UAU.Geral.AppService.Integracao.ProcessoPagamento.Interfaces;
-using Talledex.UAU.Helpers.Sistema.UAUInfra;
+using static Talledex.UAU.Helpers.Sistema.UAUInfra;
 using Talledex.UAU.Injector.Clientes;
 using System;
 using System.Collections.Generic;

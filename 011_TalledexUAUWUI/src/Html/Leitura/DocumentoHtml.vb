@@ -5,7 +5,6 @@ Namespace Html.Leitura
 ''' Holds one HTML string loaded into a hidden browser document. HtmlCode keeps the raw text for
 ''' line-based parsing, and Html and RaizHtml hold the parsed form.
 ''' </summary>
-<Runtime.InteropServices.ClassInterface(Runtime.InteropServices.ClassInterfaceType.None)>
 <Microsoft.VisualBasic.ComClass()>
 Public Class DocumentoHtml
     Implements IDisposable

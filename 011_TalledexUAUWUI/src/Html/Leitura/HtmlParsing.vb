@@ -8,7 +8,6 @@ Namespace Html.Leitura
 ''' Extracts text from a DocumentoHtml by tag, by attribute value, or from a block delimited by
 ''' comments.
 ''' </summary>
-<Runtime.InteropServices.ClassInterface(Runtime.InteropServices.ClassInterfaceType.None)>
 <Microsoft.VisualBasic.ComClass()>
 Public Class HtmlParsing
     Implements IDisposable

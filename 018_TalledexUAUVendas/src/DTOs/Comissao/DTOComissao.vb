@@ -1,7 +1,6 @@
 Imports System.Runtime.InteropServices
 
 Namespace DTOs.Comissao
-	<ClassInterface(ClassInterfaceType.None)>
 	<ComClass()>
 	Public Class DTOComissao : Implements IDisposable
 

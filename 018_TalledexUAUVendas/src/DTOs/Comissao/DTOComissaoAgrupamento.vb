@@ -5,7 +5,6 @@ Namespace DTOs.Comissao
 	''' COM clients reach these members through the interface ComClass builds from the public
 	''' members, so renaming a public property breaks late-bound callers that use the old name.
 	''' </summary>
-	<ClassInterface(ClassInterfaceType.None)>
 	<ComClass()>
 	Public Class DTOComissaoAgrupamento : Implements IDisposable
 

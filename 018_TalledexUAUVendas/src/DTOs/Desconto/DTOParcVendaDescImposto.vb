@@ -6,8 +6,7 @@ Namespace DTOs.Desconto
 ''' Instalment amounts of a sale with and without tax, exposed to COM through ComClass. COM creation
 ''' relies on the implicit public parameterless constructor.
 ''' </summary>
-<ClassInterface(ClassInterfaceType.None), _
-Microsoft.VisualBasic.ComClass()> _
+<Microsoft.VisualBasic.ComClass()> _
 Public Class DTOParcVendaDescImposto
     Implements IDisposable
 

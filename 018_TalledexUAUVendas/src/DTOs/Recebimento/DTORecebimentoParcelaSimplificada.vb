@@ -5,7 +5,6 @@ Namespace DTOs.Recebimento
 ''' One instalment within a simplified receipt. ComClass generates the COM interface from the public
 ''' members, so renaming, removing or reordering them changes what COM clients bind to.
 ''' </summary>
-<ClassInterface(ClassInterfaceType.None)>
 <ComClass()>
 Public Class DTORecebimentoParcelaSimplificada
     Implements IDisposable

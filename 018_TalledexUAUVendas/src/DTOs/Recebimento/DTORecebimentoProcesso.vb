@@ -5,7 +5,6 @@ Namespace DTOs.Recebimento
 ''' A receipt tied to a legal process. Its public members form the COM interface that ComClass
 ''' generates, so any rename or reorder changes that interface for clients.
 ''' </summary>
-<ClassInterface(ClassInterfaceType.None)>
 <ComClass()>
 Public Class DTORecebimentoProcesso
     Implements IDisposable

@@ -8,7 +8,6 @@ Namespace DTOs.Recebimento
 ''' the COM interface from the public members, so renaming, removing or reordering them breaks
 ''' existing COM clients.
 ''' </summary>
-<ClassInterface(ClassInterfaceType.None)>
 <ComClass()>
 Public Class DTORecebimentoSimplificado
     Implements IDisposable

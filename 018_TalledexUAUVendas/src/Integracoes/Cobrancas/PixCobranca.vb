@@ -11,7 +11,6 @@ Namespace Integracoes.Cobrancas
 ''' charges, call Registrar, then read each result by index. The other members forward to the
 ''' service.
 ''' </summary>
-<ClassInterface(ClassInterfaceType.None)>
 <ComClass()>
 Public Class PixCobranca
     Implements ICobrancaPixService

@@ -6,7 +6,6 @@ Namespace ObjetosDeNegocio.Configuracao
     ''' Exposed to COM. Every list starts empty, so the Adicionar methods work without calling a
     ''' setter first.
     ''' </summary>
-    <System.Runtime.InteropServices.ClassInterface(System.Runtime.InteropServices.ClassInterfaceType.None)>
     <Microsoft.VisualBasic.ComClass()>
     Public Class ConfiguracaoGerarParcelaSeguroProUau
 

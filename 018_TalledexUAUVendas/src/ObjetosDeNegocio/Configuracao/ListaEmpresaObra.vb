@@ -7,7 +7,6 @@ Namespace ObjetosDeNegocio.Configuracao
     ''' Classe que serve para armazenar empresa + obra, para utilização em mais de um local do código, 
     ''' bem como não é salvo em banco de dados.
     ''' </summary>
-    <System.Runtime.InteropServices.ClassInterface(System.Runtime.InteropServices.ClassInterfaceType.None)>
     <Microsoft.VisualBasic.ComClass()>
     Public Class ListaEmpresaObra
         Public Property empresaObra As List(Of String) = New List(Of String)
@@ -57,7 +56,6 @@ Namespace ObjetosDeNegocio.Configuracao
     ''' Classe que serve para armazenar string, para utilização em mais de um local do código, 
     ''' bem como não é salvo em banco de dados. Depois usar como parâmetro de listas.
     ''' </summary>
-    <System.Runtime.InteropServices.ClassInterface(System.Runtime.InteropServices.ClassInterfaceType.None)>
     <Microsoft.VisualBasic.ComClass()>
     Public Class ListaGenericaString
         Public Property item As List(Of String) = New List(Of String)
@@ -90,7 +88,6 @@ Namespace ObjetosDeNegocio.Configuracao
         End Function
     End Class
 
-    <System.Runtime.InteropServices.ClassInterface(System.Runtime.InteropServices.ClassInterfaceType.None)>
     <Microsoft.VisualBasic.ComClass()>
     Public Class ListaEmpresaObraVenda
 

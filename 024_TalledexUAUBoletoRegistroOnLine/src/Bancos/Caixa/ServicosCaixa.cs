@@ -9,13 +9,11 @@ using System.Net.Sockets;
 using Talledex.UAU.BoletoRegistroOnLine.Bancos.Caixa.ObjetoDeValor;
 using Talledex.UAU.BoletoRegistroOnLine.Bancos.Servicos;
 using Talledex.UAU.BoletoRegistroOnLine.Bibliotecas;
-using Talledex.UAU.BoletoRegistroOnLine.Exceptions;
 using Talledex.UAU.BoletoRegistroOnLine.Registros.Interface;
 using Talledex.UAU.BoletoRegistroOnLine.Retornos;
 using Talledex.UAU.BoletoRegistroOnLine.Retornos.Interface;
-using Talledex.UAU.BoletoRegistroOnLine.Utilitarios.Crypt.Interface;
 using Talledex.UAU.BoletoRegistroOnLine.Utilitarios.XML;
-using static Talledex.UAU.BoletoRegistroOnLine.Bancos.Servicos.ServicosWebservice;
+using static Talledex.UAU.BoletoRegistroOnLine.Bancos.ServicosWebservice;
 using static Talledex.UAU.BoletoRegistroOnLine.Registros.Interface.IArquivo;
 using static Talledex.UAU.BoletoRegistroOnLine.Registros.Interface.IBoletoGenerico;
 
@@ -431,7 +429,7 @@ namespace Talledex.UAU.BoletoRegistroOnLine.Bancos.Caixa
         /// </summary>
         public string GerarAutenticacao()
         {
-            ServicosWebservice _servicoWebService = new Bancos.Servicos.ServicosWebservice();            
+            ServicosWebservice _servicoWebService = new Bancos.ServicosWebservice();            
 
             string beneficiario = this.boletoGenerico.Beneficiario.Codigo.PadLeft(7, '0');
             string nossoNumero = this.boletoGenerico.NossoNumero.PadLeft(17, '0');

@@ -107,5 +107,16 @@ namespace Talledex.UAU.BoletoRegistroOnLine.Registros.Interface
     IDadosAuth DadosAuth { get; set; }
     #endregion
 
+    /// <summary>
+    /// Registration status a bank service reports; the numbers follow Enums.EnStatusRegistro
+    /// where the meaning is the same (0 none, 6 registered, 9 pending).
+    /// </summary>
+    enum EnStatusRegistro
+    {
+      StatusNenhum = 0,
+      StatusIncluido = 6,
+      StatusWarning = 9,
+      StatusBaixado = 10
+    }
   }
 }

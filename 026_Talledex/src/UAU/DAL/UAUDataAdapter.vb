@@ -347,7 +347,7 @@ Namespace UAU.DAL
                         ' Remove o caracter especial "@" do nome dos parametros
                         Dim nomeParam As String = parametro.Name.Replace("@", "")
 
-                        For Each campo As DAL.UAUADODB.Field In RsDados.Fields
+                        For Each campo As UAUADODB.Field In RsDados.Fields
 
                             ' Caso encontre um campo no Recordset com o mesmo nome do paramento do 
                             ' SP, atualiza o mesmo com o valor corrente do campo.

@@ -12,6 +12,7 @@ Namespace UAU.DAL
 
         Public Enum Operand
             Equal = 1
+            Igual = 1
             NotEqual = 2
             GreaterThan = 3
             GreaterThanOrEqual = 4

@@ -9,7 +9,7 @@ using Talledex.UAU.Dal.Contracts.Services;
 using Talledex.UAU.Dal.Interfaces.Dto;
 using Talledex.UAU.Dal.Interfaces.Entity;
 using Talledex.UAU.Helpers.Execucao;
-using Talledex.UAU.Helpers.Sistema.UAUInfra;
+using static Talledex.UAU.Helpers.Sistema.UAUInfra;
 using Newtonsoft.Json;
 using Talledex.UAU.Injector.Clientes;
 using Talledex.UAU.ConfigInadimplencia.DTOs.Regras;

@@ -1,11 +1,11 @@
 Option Compare Text
 
 Imports UAU.VendasProxy
-Imports DRADEVIO.CalculoParcelas.Services
-Imports DRADEVIO.CalculoParcelas.Services.Interfaces
+Imports UAU.CalculoParcelas.Services
+Imports UAU.CalculoParcelas.Services.Interfaces
 Imports UAUADODB
 
-Namespace Global.DRADEVIO.VendasProxy
+Namespace Global.UAU.VendasProxy
     Public Class CalculoVendas : Implements IDisposable
         Public Property Ambiente As AmbienteDllVendas
         Public Sub New(ByRef AmbienteDll As AmbienteDllVendas)
@@ -75,7 +75,7 @@ Namespace Global.DRADEVIO.VendasProxy
             Return ArrResultado
         End Function
         Public Function CreateRecordsetByTable(tableName As String) As Recordset
-            Dim objSql As New Talledex.DRADEVIO.DAL.SqlClientEntity
+            Dim objSql As New Talledex.UAU.DAL.SqlClientEntity
             Dim query As String = String.Format("SELECT * FROM {0} ", tableName)
             Return objSql.LoadSqlRecordset(query)
         End Function
@@ -111,7 +111,7 @@ FROM (
 ) AS Dados 
 GROUP BY Dados.CodEmp_cfg"
 
-                Dim objSql As New Talledex.DRADEVIO.DAL.SqlClientEntity()
+                Dim objSql As New Talledex.UAU.DAL.SqlClientEntity()
                 Dim sql1 As String = String.Format("{0} ", sql)
                 rsConfig = objSql.LoadSqlRecordset(sql1)
 
@@ -130,8 +130,8 @@ GROUP BY Dados.CodEmp_cfg"
                 End If
 
                 ' The Erros check is reached only when a discount percentage is configured.
-                If Ambiente.ModuloDRADEVIO.Erros IsNot Nothing Then
-                    Throw Ambiente.ModuloDRADEVIO.Erros
+                If Ambiente.ModuloUAU.Erros IsNot Nothing Then
+                    Throw Ambiente.ModuloUAU.Erros
                 End If
 
                 ' Any value other than "0", including an empty one, becomes True.
@@ -161,14 +161,14 @@ GROUP BY Dados.CodEmp_cfg"
 
         Public Function GravaBoletoBancario(ChavesDasParcelas As String(), DataCalculo As Date, Antecipado As Boolean, ComReajuste As Boolean, ExcluirBoletoExpirado As Boolean, FormaCobranca As TipoCobrancaBancaria, BoletoSacadoDetalhado As Boolean, CarneEmTresVias As Boolean, NaoValidarDados As Boolean, AcrescentarResiduo As Boolean, UsarPadraoCobrancaBolAvulso As Boolean, AgruparParcelas As Boolean, AgruparPorVenda As Boolean, VendaProposta As Byte, valorParcial As Double, PadraoCobranca As Integer, ExcluirBoletosExistentes As Boolean, ReaproveitarBoleto As Boolean, ValorTaxaBoletoReaproveitado As Double) As String(,)
             Try
-                Dim GerConfiguracoesDRADEVIO As New Talledex.DRADEVIO.Comp.GerConfiguracoesDRADEVIO
+                Dim GerConfiguracoesUAU As New Talledex.UAU.Comp.GerConfiguracoesUAU
                 Dim CaminhoArquivo As String = ""
                 ' The bulk slip flow and the regular remittance flow read their output folder from
                 ' different settings.
                 If UsarPadraoCobrancaBolAvulso = True Then
-                    CaminhoArquivo = GerConfiguracoesDRADEVIO.ConsultarConfigGerais("ConfGeral", "WCaminhoBoletoAvulso", "-1")
+                    CaminhoArquivo = GerConfiguracoesUAU.ConsultarConfigGerais("ConfGeral", "WCaminhoBoletoAvulso", "-1")
                 Else
-                    CaminhoArquivo = GerConfiguracoesDRADEVIO.ConsultarConfigGerais("ConfGeral", "WCaminhoArqRemCobranca", "-1")
+                    CaminhoArquivo = GerConfiguracoesUAU.ConsultarConfigGerais("ConfGeral", "WCaminhoArqRemCobranca", "-1")
                 End If
 
                 If String.IsNullOrEmpty(CaminhoArquivo) Then
@@ -210,7 +210,7 @@ GROUP BY Dados.CodEmp_cfg"
                     Throw New Exception("Erro interno ao consultar as parcelas do titular para incluir no SPC.")
                 ElseIf sRet.ToString.Contains("evento:") Then
                     Dim retorno = sRet.ToString.Replace("evento:", "")
-                    Ambiente.BoletoDRADEVIO.MostraFormEvento(retorno, "GravaBoletoBancario", True)
+                    Ambiente.BoletoUAU.MostraFormEvento(retorno, "GravaBoletoBancario", True)
                     Return Nothing
                 Else
                     Return CSVTwoDimensionalToArray(sRet)
@@ -226,7 +226,7 @@ GROUP BY Dados.CodEmp_cfg"
             If sRet.ToString = "erro" Then
                 Throw New Exception("Erro interno ao consultar as parcelas do titular para incluir no SPC.")
             Else
-                Dim objSql As New Talledex.DRADEVIO.DAL.SqlClientEntity()
+                Dim objSql As New Talledex.UAU.DAL.SqlClientEntity()
                 ' The workspace returns the name of a table holding the result, not the rows
                 ' themselves.
                 Dim sql As String = String.Format("SELECT * FROM {0} ", sRet)
@@ -310,10 +310,10 @@ GROUP BY Dados.CodEmp_cfg"
             Try
                 Dim desconto As Double
                 desconto = Ambiente.VendasWorkspace.CalculoVendas.CalcularDescontoAntecipacaoParcela(valorPrc, blnAntecipado, datacalculo, parcela.Empresa_reaj, parcela.Obra_reaj, parcela.NumVenda_reaj, parcela.NumParc_reaj, parcela.NumParcGer_reaj, parcela.Tipo_reaj, dataVencimento, dataProrrogacao, TotalParaQuitacao, TotalParcelasSelecionadas)
-                ' The workspace reports failures through Ambiente.ModuloDRADEVIO.Erros instead of
+                ' The workspace reports failures through Ambiente.ModuloUAU.Erros instead of
                 ' throwing, so this check must follow the call.
-                If Ambiente.ModuloDRADEVIO.Erros IsNot Nothing Then
-                    Throw Ambiente.ModuloDRADEVIO.Erros
+                If Ambiente.ModuloUAU.Erros IsNot Nothing Then
+                    Throw Ambiente.ModuloUAU.Erros
                 End If
                 Return desconto
             Catch ex As Exception

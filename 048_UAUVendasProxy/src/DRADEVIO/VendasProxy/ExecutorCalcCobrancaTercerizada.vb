@@ -1,11 +1,11 @@
 Imports UAU.VendasProxy
 Imports System.Data.SqlClient
-Imports DRADEVIO.CalculoParcelas.Services.Parametros.Builder
-Imports DRADEVIO.CalculoParcelas.Services.Requests
-Imports DRADEVIO.CalculoParcelas.Services.Responses
+Imports UAU.CalculoParcelas.Services.Parametros.Builder
+Imports UAU.CalculoParcelas.Services.Requests
+Imports UAU.CalculoParcelas.Services.Responses
 Imports UAUADODB.Versionadoras
 
-Namespace Global.DRADEVIO.VendasProxy
+Namespace Global.UAU.VendasProxy
     ''' <summary>
     ''' Outsourced-collection variant: each instalment is calculated as of today and its bulk row
     ''' also carries the bank number, branch, account and the Descricao_sec column.
@@ -23,7 +23,7 @@ Namespace Global.DRADEVIO.VendasProxy
         ''' indexer throw.
         ''' </summary>
         Protected Overrides Sub InserirCalculoDTBulk(ByVal Linha As DataRow, _
-                                          ByVal ParcelaCalculada As DRADEVIO.CalculoParcelas.Services.Interfaces.clsParcelaCalculada)
+                                          ByVal ParcelaCalculada As UAU.CalculoParcelas.Services.Interfaces.clsParcelaCalculada)
             Try
                 InsereParcelaCalculada(FormataCampo(Linha("Empresa_prc"), "Integer", Nothing),
 FormataCampo(Linha("Obra_Prc"), "String", Nothing),
@@ -98,7 +98,7 @@ FormataCampo(Linha("Descricao_sec"), "String", Nothing))
             Try
                 ' Formatting Now and parsing it back drops the time of day, so both dates are
                 ' today at midnight.
-                Dim ParcelaCalculada As DRADEVIO.CalculoParcelas.Services.Interfaces.clsParcelaCalculada = _
+                Dim ParcelaCalculada As UAU.CalculoParcelas.Services.Interfaces.clsParcelaCalculada = _
                     Me.GerenciadoraParcelas.RetornaCalculoDaParcela(PArcela,
                                                             CDate(Now.ToString("dd/MM/yyyy")),
                                                             CDate(Now.ToString("dd/MM/yyyy")),

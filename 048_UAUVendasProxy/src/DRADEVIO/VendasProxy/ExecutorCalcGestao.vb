@@ -2,12 +2,12 @@ Option Compare Text
 
 Imports UAU.VendasProxy
 Imports System.Data.SqlClient
-Imports DRADEVIO.CalculoParcelas.Services.Parametros.Builder
-Imports DRADEVIO.CalculoParcelas.Services.Requests
-Imports DRADEVIO.CalculoParcelas.Services.Responses
+Imports UAU.CalculoParcelas.Services.Parametros.Builder
+Imports UAU.CalculoParcelas.Services.Requests
+Imports UAU.CalculoParcelas.Services.Responses
 Imports UAUADODB.Versionadoras
 
-Namespace Global.DRADEVIO.VendasProxy
+Namespace Global.UAU.VendasProxy
     ''' <summary>
     ''' Management-reporting variant: the bulk row carries sale totals, deposit percentage and
     ''' reconciliation-dependent calculation status. Only the row layout is overridden here.
@@ -27,7 +27,7 @@ Namespace Global.DRADEVIO.VendasProxy
         ''' left as calculated.
         ''' </summary>
         Protected Overrides Sub InserirCalculoDTBulk(ByVal Linha As DataRow, _
-                                          ByVal ParcelaCalculada As DRADEVIO.CalculoParcelas.Services.Interfaces.clsParcelaCalculada)
+                                          ByVal ParcelaCalculada As UAU.CalculoParcelas.Services.Interfaces.clsParcelaCalculada)
             Try
 
                 ' Calculado_ven is the starting status, with 0 passed to FormataCampo as the

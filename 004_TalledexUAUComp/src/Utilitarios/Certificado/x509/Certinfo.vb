@@ -4,7 +4,6 @@ Namespace Utilitarios.Certificado.x509
 ''' <summary>
 ''' No class interface is generated; COM clients use the interface built by ComClass.
 ''' </summary>
-<ClassInterface(ClassInterfaceType.None)> _
 <ComClass()> _
 Public Class CertInfo
     ''' <summary>

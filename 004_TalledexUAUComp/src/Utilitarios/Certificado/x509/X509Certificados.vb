@@ -11,8 +11,7 @@ Namespace Utilitarios.Certificado.x509
     ''' Exposed to COM; COM callers use the name-based overloads, while members marked
     ''' ComVisible(False) take X509Certificate2 objects for .NET callers.
     ''' </summary>
-    <ClassInterface(ClassInterfaceType.None),
-     ComClass()>
+    <ComClass()>
     Public Class X509Certificados
 
         Private RecipienteBuscaCertificadosValue As String

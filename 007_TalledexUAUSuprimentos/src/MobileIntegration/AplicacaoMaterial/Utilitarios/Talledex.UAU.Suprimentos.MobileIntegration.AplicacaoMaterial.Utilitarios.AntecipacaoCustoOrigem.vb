@@ -6,7 +6,6 @@ Imports UAUADODB
 
 Namespace MobileIntegration.AplicacaoMaterial.Utilitarios
 
-    <ClassInterface(ClassInterfaceType.None)>
     <ComClass()>
     Public Class AntecipacaoCustoOrigem
         Dim _MesDestinoSiCriada As New List(Of String)

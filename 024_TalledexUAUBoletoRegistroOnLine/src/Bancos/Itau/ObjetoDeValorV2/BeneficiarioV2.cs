@@ -1,5 +1,3 @@
-using Talledex.UAU.BoletoRegistroOnLine.ObjetoDeValor;
-
 namespace Talledex.UAU.BoletoRegistroOnLine.Bancos.Itau.ObjetoDeValorV2
 {
     /// <summary>

@@ -4,14 +4,14 @@ Imports UAU.VendasProxy
 Imports System.Collections.Generic
 Imports ParcelasTempModels
 Imports System.Threading
-Imports DRADEVIO.VendasProxy.Excecao
-Imports DRADEVIO.VendasProxy.CalculoParcela
-Imports DRADEVIO.VendasProxy.CalculoParcela.Eventos
-Imports DRADEVIO.Infra.WcfHelpers
-Imports DRADEVIO.CalculoParcelas.Services.Interfaces
+Imports UAU.VendasProxy.Excecao
+Imports UAU.VendasProxy.CalculoParcela
+Imports UAU.VendasProxy.CalculoParcela.Eventos
+Imports UAU.Infra.WcfHelpers
+Imports UAU.CalculoParcelas.Services.Interfaces
 Imports System.ServiceModel
 
-Namespace Global.DRADEVIO.VendasProxy.CalculoParcela
+Namespace Global.UAU.VendasProxy.CalculoParcela
 
 <ComClass()>
 Public Class CalculadorParcela
@@ -148,8 +148,8 @@ Public Class CalculadorParcela
                 configuracao.TipoExecutarCalculo = TipoCalculo.ReceberRecebidaGestao
             ElseIf TypeOf configuracao Is ConfiguracaoParcelasReceberRecebida Then
                 configuracao.TipoExecutarCalculo = TipoCalculo.ReceberRecebida
-            ElseIf TypeOf configuracao Is ConfiguracaoParcelasAReceberProDRADEVIO Or TypeOf configuracao Is ConfiguracaoParcelasAReceberProDRADEVIO Then
-                configuracao.TipoExecutarCalculo = TipoCalculo.ProDRADEVIO
+            ElseIf TypeOf configuracao Is ConfiguracaoParcelasAReceberProUAU Or TypeOf configuracao Is ConfiguracaoParcelasAReceberProUAU Then
+                configuracao.TipoExecutarCalculo = TipoCalculo.ProUAU
             ElseIf TypeOf configuracao Is ConfiguracaoParcelasCobrancaTerceirizada Then
                 configuracao.TipoExecutarCalculo = TipoCalculo.CobrancaTerceirizada
             Else
@@ -228,7 +228,7 @@ Public Class CalculadorParcela
                                                    System.DateTime.Now.ToString("dd/MM/yyyy HH:mm:ss"), QuantidadeParcelasCalculadas.ToString)
 
             If TeveErroProcessamento Then
-                Mensagem &= " Houve erro no processamento verifique o arquivo de logs do ProDRADEVIO "
+                Mensagem &= " Houve erro no processamento verifique o arquivo de logs do ProUAU "
                 For Each ex As Exception In ListaExValue
                     CalculoEventos.onExecutarAcao(ex.Message, -1, 100)
                 Next
@@ -251,12 +251,12 @@ Public Class CalculadorParcela
     Public Function IniciarCalculoContasReceberCalcServico() As String
         Dim ServicoConcluido As Boolean = False
         Dim status As StatusProcessamento
-        Dim servico As ICalculoParcelasProDRADEVIO
+        Dim servico As ICalculoParcelasProUAU
         Dim retorno As String
 
         Try
-            servico = FabricaServicos.CriarInstanciaServico(Of ICalculoParcelasProDRADEVIO)()
-            status = servico.CalcularParcelasProDRADEVIO(DateTime.MinValue, False, False, True)
+            servico = FabricaServicos.CriarInstanciaServico(Of ICalculoParcelasProUAU)()
+            status = servico.CalcularParcelasProUAU(DateTime.MinValue, False, False, True)
 
         Catch ex As EndpointNotFoundException
             RegistrarExceptionThread(ex)

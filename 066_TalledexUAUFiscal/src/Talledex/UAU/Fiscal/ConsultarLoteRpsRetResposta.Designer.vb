@@ -9,7 +9,7 @@ Imports System.IO
 Imports System.Xml
 Imports System.Xml.Serialization
 
-Namespace Talledex.UAU.Fiscal
+Namespace Global.Talledex.UAU.Fiscal
     
     <Serializable(),  _
      GeneratedCodeAttribute("System.Xml", "4.0.30319.34234"),  _

@@ -4,7 +4,7 @@ Imports System.Collections
 Imports System.Xml.Schema
 Imports System.ComponentModel
 Imports System.IO
-Namespace Talledex.UAU.Fiscal
+Namespace Global.Talledex.UAU.Fiscal
 
 	''' <summary>
 	''' Root element of the range-query reply. XmlRoot places it in the ABRASF namespace and makes

@@ -7,7 +7,7 @@ Imports System.IO
 Imports System.Xml
 Imports System.Xml.Serialization
 
-Namespace Talledex.UAU.Fiscal
+Namespace Global.Talledex.UAU.Fiscal
     
     <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Xml", "4.0.30319.34234"),  _
      System.SerializableAttribute(),  _

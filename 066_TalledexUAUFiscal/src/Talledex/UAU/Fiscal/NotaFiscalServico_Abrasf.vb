@@ -1,6 +1,6 @@
 Imports UAU.Fiscal.WebService,UAU.Base,UAU.TeldeLin,System,System.Collections,System.ComponentModel,System.Data,System.Web,System.Web.Services,System.xml.serialization
 
-Namespace Talledex.UAU.Fiscal
+Namespace Global.Talledex.UAU.Fiscal
 #Region "04_loa (arquivos)/xsd_pars/nfse_v_2.xsd"
     ''' <summary>
     ''' Grupo de identificação de tomador

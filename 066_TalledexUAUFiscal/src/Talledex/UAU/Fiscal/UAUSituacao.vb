@@ -2,7 +2,7 @@ Imports System.CodeDom.Compiler
 Imports System.ComponentModel
 Imports System.Xml.Serialization
 
-Namespace Talledex.UAU.Fiscal
+Namespace Global.Talledex.UAU.Fiscal
 
 
     <GeneratedCodeAttribute("System.Xml", "4.0.30319.34234"), SerializableAttribute(), _

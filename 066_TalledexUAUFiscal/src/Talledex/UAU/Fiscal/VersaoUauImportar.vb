@@ -1,4 +1,4 @@
-Namespace Talledex.UAU.Fiscal
+Namespace Global.Talledex.UAU.Fiscal
 
     ''' <summary>
     ''' XmlSerializer uses this to record which choice element, Cnpj or Cpf, the paired item holds.

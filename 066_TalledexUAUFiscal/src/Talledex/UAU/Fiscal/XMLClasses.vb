@@ -2,7 +2,7 @@ Imports System.Collections.Generic
 Imports System.Xml.Serialization
 Imports System.ComponentModel
 
-Namespace Talledex.UAU.Fiscal
+Namespace Global.Talledex.UAU.Fiscal
     '''<summary>
     '''Assinatura digital XML
     '''</summary>

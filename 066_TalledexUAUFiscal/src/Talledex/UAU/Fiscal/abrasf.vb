@@ -2,7 +2,7 @@ Option Strict Off
 Option Explicit On
 
 
-Namespace Talledex.UAU.Fiscal
+Namespace Global.Talledex.UAU.Fiscal
     
     ''' <summary>
     ''' This class holds the confirmation of a cancellation: the request it answers, its date and

@@ -1,5 +1,5 @@
 using Talledex.UAU.BarCode.Services.Interfaces;
-using Talledex.UAU.Helpers.Sistema.UAUInfra;
+using static Talledex.UAU.Helpers.Sistema.UAUInfra;
 using Talledex.UAU.Injector.Clientes;
 using Talledex.UAU.Pagamentos.Interfaces;
 using Newtonsoft.Json;

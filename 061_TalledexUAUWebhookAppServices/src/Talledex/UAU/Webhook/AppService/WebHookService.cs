@@ -78,7 +78,7 @@ namespace Talledex.UAU.Webhook.AppService
         {
             var value = DTOWebhook.CreateIDTOWebhook(webhook);
             IResultValue<int> retorno = dominio.GravarWebhook(value);
-            if (retorno.Status == System.Net.HttpStatusCode.InternalServerError)
+            if ((System.Net.HttpStatusCode)retorno.Status == System.Net.HttpStatusCode.InternalServerError)
             {
                 // Rethrows the first recorded error's message with that exception as inner;
                 // assumes Errors holds at least one entry.
@@ -115,11 +115,11 @@ namespace Talledex.UAU.Webhook.AppService
         public bool ExcluirWebhook(int id)
         {
             IResultValue<bool> retorno = dominio.ExcluirWebhook(id);
-            if (retorno.Status == System.Net.HttpStatusCode.OK)
+            if ((System.Net.HttpStatusCode)retorno.Status == System.Net.HttpStatusCode.OK)
             {
                 return true;
             }
-            else if (retorno.Status == System.Net.HttpStatusCode.InternalServerError)
+            else if ((System.Net.HttpStatusCode)retorno.Status == System.Net.HttpStatusCode.InternalServerError)
             {
                 throw new Exception(retorno.Errors[0].Exception.Message, retorno.Errors[0].Exception);
             }

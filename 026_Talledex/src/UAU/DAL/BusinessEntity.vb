@@ -1,0 +1,701 @@
+Imports System.Collections.Specialized
+Imports System.Reflection
+
+Namespace UAU.DAL
+    ''' <summary>
+    ''' Base of the table classes. The rows loaded (LoadFromSql, Query.Load, …) sit in DefaultView,
+    ''' a recordset held apart from the connection: the typed Get…/Set… accessors read and write its
+    ''' current row, AddNew adds one, and Save writes every added, changed and deleted row back with
+    ''' the insert, update and delete commands the table class builds, in one transaction of the
+    ''' thread's TransactionMgr. Insert, Alter and Delete write one Info object directly.
+    ''' </summary>
+    Public MustInherit Class BusinessEntity
+        Implements IBusinessEntity
+
+        ''' <summary>Names of the appSettings keys the connection is read from.</summary>
+        Public Const DefaultConnectionStringConfig As String = "UAUConnection"
+        Public Const UauRolePass As String = "UauRolePass"
+        Public Const UauBDPath As String = "UauBDPath"
+        Public Const connStringUtilizar As String = "ConnStringUtilizar"
+
+        Private _querySource As String = String.Empty
+        Private _view As UAUrecordset
+        Private _query As DynamicQuery
+        Private _savedFilter As Object
+        Private _savedBookmark As Object
+
+#Region "Factory"
+
+        Friend MustOverride Function ConvertIDbDataAdapter(ByVal dataAdapter As UAUDataAdapter) As UAUDataAdapter
+        Friend MustOverride Function CreateDynamicQuery(ByVal entity As BusinessEntity) As DynamicQuery
+        Friend MustOverride Function CreateIDataParameter() As UAUADODB.Parameter
+        Friend MustOverride Function CreateIDataParameter(ByVal name As String, ByVal value As Object) As UAUADODB.Parameter
+        Friend MustOverride Function CreateIDbCommand() As UAUADODB.Command
+        Friend MustOverride Function CreateIDbConnection() As UAUADODB.Connection
+        Friend MustOverride Function CreateIDbDataAdapter() As UAUDataAdapter
+        Protected MustOverride Function _LoadFromRawSql(ByVal rawSql As String, ByVal ParamArray parameters() As Object) As UAUADODB.Command
+        Protected MustOverride Function _LoadFromRawProcedure(ByVal storeProcName As String, ByVal commandType As UAUADODB.CommandTypeEnum, ByVal ParamArray parameters() As Object) As UAUADODB.Command
+
+        ''' <summary>The table classes build their own commands; an entity with no table has none.</summary>
+        Protected Overridable Function GetInsertCommand() As UAUADODB.Command
+            Return Nothing
+        End Function
+
+        Protected Overridable Function GetUpdateCommand() As UAUADODB.Command
+            Return Nothing
+        End Function
+
+        Protected Overridable Function GetDeleteCommand() As UAUADODB.Command
+            Return Nothing
+        End Function
+
+        Protected Overridable Function GetPrimaryKeyFields() As String()
+            Return New String() {}
+        End Function
+
+        ''' <summary>The identity column of the table, "" when it has none.</summary>
+        Protected Overridable Function GetIdentityField() As String
+            Return String.Empty
+        End Function
+
+#End Region
+
+#Region "Properties"
+
+        Public Property QuerySource() As String Implements IBusinessEntity.QuerySource
+            Get
+                Return _querySource
+            End Get
+            Set(ByVal value As String)
+                _querySource = value
+            End Set
+        End Property
+
+        Public ReadOnly Property Query() As DynamicQuery
+            Get
+                If _query Is Nothing Then
+                    _query = CreateDynamicQuery(Me)
+                End If
+                Return _query
+            End Get
+        End Property
+
+        ''' <summary>The rows loaded; an empty, closed recordset before any load.</summary>
+        Public ReadOnly Property DefaultView() As UAUrecordset Implements IBusinessEntity.DefaultView
+            Get
+                If _view Is Nothing Then
+                    _view = New UAUrecordset
+                End If
+                Return _view
+            End Get
+        End Property
+
+        Public ReadOnly Property GetTablePrimaryKeyFields() As String() Implements IBusinessEntity.GetTablePrimaryKeyFields
+            Get
+                Return GetPrimaryKeyFields()
+            End Get
+        End Property
+
+        Private ReadOnly Property IsOpen() As Boolean
+            Get
+                Return _view IsNot Nothing AndAlso _view.State = UAUADODB.ObjectStateEnum.adStateOpen
+            End Get
+        End Property
+
+        Public ReadOnly Property RowCount() As Integer
+            Get
+                If Not IsOpen Then Return 0
+                Return _view.RecordCount
+            End Get
+        End Property
+
+        Public ReadOnly Property EOF() As Boolean
+            Get
+                Return DefaultView.EOF
+            End Get
+        End Property
+
+        Public Property Filter() As Object
+            Get
+                Return DefaultView.Filter
+            End Get
+            Set(ByVal value As Object)
+                DefaultView.Filter = value
+            End Set
+        End Property
+
+        Public Property Sort() As String
+            Get
+                Return DefaultView.Sort
+            End Get
+            Set(ByVal value As String)
+                DefaultView.Sort = value
+            End Set
+        End Property
+
+#End Region
+
+#Region "Navigation"
+
+        Public Sub Rewind()
+            If RowCount > 0 Then _view.MoveFirst()
+        End Sub
+
+        Public Function MoveNext() As Boolean
+            If Not IsOpen OrElse _view.EOF Then Return False
+            _view.MoveNext()
+            Return Not _view.EOF
+        End Function
+
+        ''' <summary>Keeps the filter and the current row, for RestaurarPosicaoFiltro.</summary>
+        Public Sub ArmazenarPosicaoEFiltro()
+            If Not IsOpen Then Return
+            _savedFilter = _view.Filter
+            _savedBookmark = If(_view.EOF OrElse _view.BOF, Nothing, _view.Bookmark)
+        End Sub
+
+        Public Sub RestaurarPosicaoFiltro()
+            If Not IsOpen Then Return
+            _view.Filter = If(_savedFilter, "")
+            If _savedBookmark IsNot Nothing Then
+                Try
+                    _view.Bookmark = _savedBookmark
+                Catch ex As ArgumentException
+                    ' The row saved is no longer among those the filter shows.
+                End Try
+            End If
+            _savedFilter = Nothing
+            _savedBookmark = Nothing
+        End Sub
+
+        ''' <summary>
+        ''' Filters DefaultView down to the row whose key columns hold the values of info.
+        ''' </summary>
+        Public Function FindByPrimaryKey(ByVal info As Info) As Boolean
+            Dim parts As New List(Of String)
+            For Each key As String In GetPrimaryKeyFields()
+                parts.Add("[" & key & "] = " & FilterLiteral(info.GetValueColumn(key)))
+            Next
+            DefaultView.Filter = String.Join(" AND ", parts)
+            Return Not DefaultView.EOF
+        End Function
+
+        Private Shared Function FilterLiteral(ByVal value As Object) As String
+            If value Is Nothing OrElse TypeOf value Is DBNull Then Return "NULL"
+            If TypeOf value Is String OrElse TypeOf value Is Char Then Return "'" & CStr(value).Replace("'", "''") & "'"
+            If TypeOf value Is Date Then Return "#" & CDate(value).ToString("MM/dd/yyyy HH:mm:ss", Globalization.CultureInfo.InvariantCulture) & "#"
+            If TypeOf value Is Boolean Then Return If(CBool(value), "1", "0")
+            Return Convert.ToString(value, Globalization.CultureInfo.InvariantCulture)
+        End Function
+
+#End Region
+
+#Region "Loading"
+
+        ''' <summary>
+        ''' The command for sql with its parameters: a ListDictionary holds each parameter as key
+        ''' and its value as value. Text that declares its own parameters (…=?) only gets them
+        ''' appended; otherwise their declarations are put before it.
+        ''' </summary>
+        Private Function BuildCommand(ByVal sql As String, ByVal parameters As ListDictionary, ByVal commandType As UAUADODB.CommandTypeEnum) As UAUADODB.Command
+            Dim list As New List(Of Object)
+            If parameters IsNot Nothing Then
+                For Each entry As DictionaryEntry In parameters
+                    Dim p As UAUADODB.Parameter
+                    If TypeOf entry.Key Is UAUADODB.Parameter Then
+                        p = CType(entry.Key, UAUADODB.Parameter)
+                        p.Value = If(entry.Value, DBNull.Value)
+                    ElseIf TypeOf entry.Value Is UAUADODB.Parameter Then
+                        p = CType(entry.Value, UAUADODB.Parameter)
+                    Else
+                        p = CreateIDataParameter(CStr(entry.Key), If(entry.Value, DBNull.Value))
+                    End If
+                    list.Add(p)
+                Next
+            End If
+
+            Dim cmd As UAUADODB.Command
+            Dim trimmed As String = If(sql, "").Trim()
+            If commandType = UAUADODB.CommandTypeEnum.adCmdStoredProc AndAlso trimmed.IndexOfAny(New Char() {" "c, ControlChars.Tab, ControlChars.Cr, ControlChars.Lf}) < 0 Then
+                cmd = _LoadFromRawProcedure(trimmed, commandType, list.ToArray())
+            ElseIf list.Count = 0 OrElse trimmed.Contains("?") Then
+                cmd = CreateIDbCommand()
+                cmd.CommandType = UAUADODB.CommandTypeEnum.adCmdText
+                cmd.CommandText = sql
+                For Each p As UAUADODB.Parameter In list
+                    cmd.Parameters.Append(p)
+                Next
+            Else
+                cmd = _LoadFromRawSql(sql, list.ToArray())
+                cmd.CommandType = UAUADODB.CommandTypeEnum.adCmdText
+            End If
+            Return cmd
+        End Function
+
+        ''' <summary>Runs cmd in the thread's connection and keeps the rows in DefaultView.</summary>
+        Friend Function LoadFromCommand(ByVal cmd As UAUADODB.Command) As Boolean
+            Dim rs As UAUrecordset = FillRecordset(cmd)
+            _view = rs
+            Return rs.RecordCount > 0
+        End Function
+
+        Private Function FillRecordset(ByVal cmd As UAUADODB.Command) As UAUrecordset
+            TransactionMgr.ThreadTransactionMgr().Enlist(cmd, Me)
+            Dim adapter As UAUDataAdapter = ConvertIDbDataAdapter(CreateIDbDataAdapter())
+            adapter.SetCommand(cmd, UAUDataAdapter.TypeCommand.selectCmd)
+            Dim rs As UAUrecordset = Nothing
+            adapter.Fill(rs)
+            Return rs
+        End Function
+
+        Friend Function ExecuteCommand(ByVal cmd As UAUADODB.Command) As Integer
+            TransactionMgr.ThreadTransactionMgr().Enlist(cmd, Me)
+            Dim affected As Object = Nothing
+            cmd.Execute(affected)
+            Return If(affected Is Nothing, 0, CInt(affected))
+        End Function
+
+        Public Function LoadFromSql(ByVal sql As String, Optional ByVal parameters As ListDictionary = Nothing, Optional ByVal commandType As UAUADODB.CommandTypeEnum = UAUADODB.CommandTypeEnum.adCmdText) As Boolean
+            Return LoadFromCommand(BuildCommand(sql, parameters, commandType))
+        End Function
+
+        Public Function loadDefaultView(ByVal sql As String) As Boolean
+            Return LoadFromSql(sql)
+        End Function
+
+        Public Function LoadFromRawSql(ByVal rawSql As String, ByVal ParamArray parameters() As Object) As Boolean
+            Return LoadFromCommand(_LoadFromRawSql(rawSql, parameters))
+        End Function
+
+        ''' <summary>
+        ''' Loads DefaultView from a stored procedure (a bare name) or from SQL text. The keys of
+        ''' Parameters name the procedure's parameters.
+        ''' </summary>
+        Public Function LoadFromSqlRepository(ByVal sp As String, Optional ByRef Parameters As ListDictionary = Nothing) As Boolean Implements IBusinessEntity.LoadFromSqlRepository
+            Return LoadFromSql(sp, Parameters, UAUADODB.CommandTypeEnum.adCmdStoredProc)
+        End Function
+
+        ''' <summary>Rows of sql in a recordset of their own; DefaultView stays as it is.</summary>
+        Public Function LoadSqlRecordset(ByVal sql As String, Optional ByVal parameters As ListDictionary = Nothing, Optional ByVal commandType As UAUADODB.CommandTypeEnum = UAUADODB.CommandTypeEnum.adCmdText) As UAUADODB.Recordset
+            Return FillRecordset(BuildCommand(sql, parameters, commandType))
+        End Function
+
+        ''' <summary>
+        ''' Runs sql; the recordset returned holds the rows of its first SELECT, if any.
+        ''' commandTimeout in seconds, 0 for the connection's.
+        ''' </summary>
+        Public Function ExecuteSql(ByVal sql As String, Optional ByVal parameters As ListDictionary = Nothing, Optional ByVal commandType As UAUADODB.CommandTypeEnum = UAUADODB.CommandTypeEnum.adCmdText, Optional ByVal commandTimeout As Integer = 0) As UAUADODB.Recordset
+            Dim cmd As UAUADODB.Command = BuildCommand(sql, parameters, commandType)
+            TransactionMgr.ThreadTransactionMgr().Enlist(cmd, Me)
+            cmd.CommandTimeout = If(commandTimeout > 0, commandTimeout, cmd.ActiveConnection.CommandTimeout)
+            Return cmd.Execute()
+        End Function
+
+        Public Sub FlushData()
+            _view = Nothing
+            _query = Nothing
+        End Sub
+
+#End Region
+
+#Region "Changes"
+
+        ''' <summary>
+        ''' Adds an empty row and makes it current; with nothing loaded yet, the columns of the
+        ''' table are read first.
+        ''' </summary>
+        Public Overridable Sub AddNew()
+            If Not IsOpen Then
+                LoadFromSql("SELECT * FROM [" & QuerySource & "] WHERE 1 = 0")
+            End If
+            _view.AddNew()
+        End Sub
+
+        Public Overridable Sub MarkAsDeleted()
+            DefaultView.Delete(UAUADODB.AffectEnum.adAffectCurrent)
+        End Sub
+
+        ''' <summary>Marks the pending changes of DefaultView as written, without writing them.</summary>
+        Public Sub AcceptChanges(Optional ByVal affect As UAUADODB.AffectEnum = UAUADODB.AffectEnum.adAffectAll)
+            If IsOpen Then _view.UpdateBatch(affect)
+        End Sub
+
+        ''' <summary>
+        ''' Writes the added, changed and deleted rows of DefaultView to the table, in one
+        ''' transaction. habilitaResync reads each added row back (identity and default values).
+        ''' </summary>
+        Public Sub Save(Optional ByVal habilitaResync As Boolean = False)
+            Update(habilitaResync)
+        End Sub
+
+        ''' <summary>What Save does; views override it to refuse.</summary>
+        Public Overridable Sub Update(Optional ByVal habilitaResyncCommand As Boolean = False)
+            Dim habilitaResync As Boolean = habilitaResyncCommand
+            If Not IsOpen Then Return
+            Dim tx As TransactionMgr = TransactionMgr.ThreadTransactionMgr()
+            Dim filter As Object = _view.Filter
+            tx.BeginTransaction()
+            Try
+                _view.Filter = UAUADODB.FilterGroupEnum.adFilterPendingRecords
+                _view.MoveFirst()
+                While Not _view.EOF
+                    Dim cmd As UAUADODB.Command
+                    Dim status As Integer = _view.Status
+                    If (status And UAUADODB.RecordStatusEnum.adRecNew) <> 0 Then
+                        cmd = GetInsertCommand()
+                    ElseIf (status And UAUADODB.RecordStatusEnum.adRecDeleted) <> 0 Then
+                        cmd = GetDeleteCommand()
+                    Else
+                        cmd = GetUpdateCommand()
+                    End If
+                    For Each p As UAUADODB.Parameter In cmd.Parameters
+                        p.Value = CurrentValue(p.Name.Replace("@", ""))
+                    Next
+                    ExecuteCommand(cmd)
+                    If habilitaResync AndAlso (status And UAUADODB.RecordStatusEnum.adRecNew) <> 0 Then
+                        Resync()
+                    End If
+                    _view.MoveNext()
+                End While
+                _view.UpdateBatch(UAUADODB.AffectEnum.adAffectAll)
+                tx.CommitTransaction()
+            Catch
+                tx.RollbackTransaction()
+                Throw
+            Finally
+                _view.Filter = If(filter, "")
+            End Try
+        End Sub
+
+        ''' <summary>Value of a column of the current row; DBNull for a column the view lacks.</summary>
+        Private Function CurrentValue(ByVal column As String) As Object
+            For Each f As UAUADODB.Field In _view.Fields
+                If String.Equals(f.Name, column, StringComparison.OrdinalIgnoreCase) Then Return f.Value
+            Next
+            Return DBNull.Value
+        End Function
+
+        ''' <summary>Reads the current row back from the table by its key.</summary>
+        Private Sub Resync()
+            Dim keys As String() = GetPrimaryKeyFields()
+            If keys.Length = 0 Then Return
+            Dim cmd As UAUADODB.Command = CreateIDbCommand()
+            Dim where As New List(Of String)
+            For Each key As String In keys
+                where.Add("[" & key & "] = ?")
+                cmd.Parameters.Append(CreateIDataParameter("@" & key, CurrentValue(key)))
+            Next
+            cmd.CommandType = UAUADODB.CommandTypeEnum.adCmdText
+            cmd.CommandText = "SELECT * FROM [" & QuerySource & "] WHERE " & String.Join(" AND ", where)
+            TransactionMgr.ThreadTransactionMgr().Enlist(cmd, Me)
+            Dim fresh As UAUADODB.Recordset = cmd.Execute()
+            If fresh.State = UAUADODB.ObjectStateEnum.adStateOpen AndAlso Not fresh.EOF Then
+                For Each f As UAUADODB.Field In fresh.Fields
+                    Try
+                        _view.Fields(f.Name).Value = f.Value
+                    Catch ex As IndexOutOfRangeException
+                    End Try
+                Next
+            End If
+        End Sub
+
+        Private Sub WriteInfo(ByVal info As Info, ByVal cmd As UAUADODB.Command, ByVal typeCmd As UAUDataAdapter.TypeCommand)
+            TransactionMgr.ThreadTransactionMgr().Enlist(cmd, Me)
+            Dim adapter As UAUDataAdapter = ConvertIDbDataAdapter(CreateIDbDataAdapter())
+            adapter.SetCommand(cmd, typeCmd)
+            adapter.ExecuteCommand(info, typeCmd)
+        End Sub
+
+        Protected Overridable Sub Insert(ByVal info As Info)
+            WriteInfo(info, GetInsertCommand(), UAUDataAdapter.TypeCommand.insertCmd)
+        End Sub
+
+        Protected Overridable Sub Alter(ByVal info As Info)
+            WriteInfo(info, GetUpdateCommand(), UAUDataAdapter.TypeCommand.updateCmd)
+        End Sub
+
+        Protected Overridable Sub Delete(ByVal info As Info)
+            WriteInfo(info, GetDeleteCommand(), UAUDataAdapter.TypeCommand.deleteCmd)
+        End Sub
+
+        ''' <summary>
+        ''' "[k1] = @k1 AND [k2] = @k2" for the key columns; the statements that use it declare
+        ''' those variables first.
+        ''' </summary>
+        Protected Function GetWherePrimaryKey() As String
+            Return String.Join(" AND ", GetPrimaryKeyFields().Select(Function(k) "[" & k & "] = @" & k))
+        End Function
+
+        ''' <summary>
+        ''' UPDATE of every column in parameters but the key columns, which choose the row. The
+        ''' text first declares the parameters, each filled by position.
+        ''' </summary>
+        Protected Function GetSQLUpdate(ByVal parameters As UAUADODB.Parameters) As String
+            Dim keys As New HashSet(Of String)(GetPrimaryKeyFields(), StringComparer.OrdinalIgnoreCase)
+            Dim sets As New List(Of String)
+            For Each p As UAUADODB.Parameter In parameters
+                Dim column As String = p.Name.Replace("@", "")
+                If Not keys.Contains(column) Then sets.Add("[" & column & "] = " & p.Name)
+            Next
+            If sets.Count = 0 AndAlso keys.Count > 0 Then
+                Dim first As String = GetPrimaryKeyFields()(0)
+                sets.Add("[" & first & "] = [" & first & "]")
+            End If
+            Return UAUADODBUtil.CriaDeclaracaoParametros(parameters) &
+                   "UPDATE [" & QuerySource & "] SET " & String.Join(", ", sets) & " WHERE " & GetWherePrimaryKey()
+        End Function
+
+#End Region
+
+#Region "Columns"
+
+        ''' <summary>The field of the current row for columnName.</summary>
+        Protected Function GetField(ByRef field As UAUADODB.Field, ByVal columnName As String) As UAUADODB.Field
+            field = DefaultView.Fields(columnName)
+            Return field
+        End Function
+
+        Public Function IsColumnNull(ByVal columnName As String) As Boolean
+            Dim v As Object = DefaultView.Fields(columnName).Value
+            Return v Is Nothing OrElse TypeOf v Is DBNull
+        End Function
+
+        Public Sub SetColumnNull(ByVal columnName As String)
+            DefaultView.Fields(columnName).Value = DBNull.Value
+        End Sub
+
+        Public Function GetColumn(ByVal columnName As String) As Object
+            Return DefaultView.Fields(columnName).Value
+        End Function
+
+        Public Sub SetColumn(ByVal columnName As String, ByVal value As Object)
+            DefaultView.Fields(columnName).Value = value
+        End Sub
+
+        Private Shared Function Read(ByVal field As UAUADODB.Field) As Object
+            Dim v As Object = field.Value
+            If TypeOf v Is DBNull Then Return Nothing
+            Return v
+        End Function
+
+        Private Shared Sub Write(ByVal field As UAUADODB.Field, ByVal value As Object)
+            field.Value = If(value, DBNull.Value)
+        End Sub
+
+        ' A null column reads as the type's default value; the s_ properties check IsColumnNull.
+        Protected Function GetString(ByVal field As UAUADODB.Field) As String
+            Dim v As Object = Read(field)
+            Return If(v Is Nothing, Nothing, CStr(v))
+        End Function
+        Protected Sub SetString(ByVal field As UAUADODB.Field, ByVal value As String)
+            Write(field, value)
+        End Sub
+        Protected Function GetInteger(ByVal field As UAUADODB.Field) As Integer
+            Return CInt(If(Read(field), 0))
+        End Function
+        Protected Sub SetInteger(ByVal field As UAUADODB.Field, ByVal value As Integer)
+            Write(field, value)
+        End Sub
+        Protected Function GetLong(ByVal field As UAUADODB.Field) As Long
+            Return CLng(If(Read(field), 0))
+        End Function
+        Protected Sub SetLong(ByVal field As UAUADODB.Field, ByVal value As Long)
+            Write(field, value)
+        End Sub
+        Protected Function GetShort(ByVal field As UAUADODB.Field) As Short
+            Return CShort(If(Read(field), 0))
+        End Function
+        Protected Sub SetShort(ByVal field As UAUADODB.Field, ByVal value As Short)
+            Write(field, value)
+        End Sub
+        Protected Function GetByte(ByVal field As UAUADODB.Field) As Byte
+            Return CByte(If(Read(field), 0))
+        End Function
+        Protected Sub SetByte(ByVal field As UAUADODB.Field, ByVal value As Byte)
+            Write(field, value)
+        End Sub
+        Protected Function GetDouble(ByVal field As UAUADODB.Field) As Double
+            Return CDbl(If(Read(field), 0))
+        End Function
+        Protected Sub SetDouble(ByVal field As UAUADODB.Field, ByVal value As Double)
+            Write(field, value)
+        End Sub
+        Protected Function GetDecimal(ByVal field As UAUADODB.Field) As Decimal
+            Return CDec(If(Read(field), 0))
+        End Function
+        Protected Sub SetDecimal(ByVal field As UAUADODB.Field, ByVal value As Decimal)
+            Write(field, value)
+        End Sub
+        Protected Function GetDateTime(ByVal field As UAUADODB.Field) As DateTime
+            Return CDate(If(Read(field), DateTime.MinValue))
+        End Function
+        Protected Sub SetDateTime(ByVal field As UAUADODB.Field, ByVal value As DateTime)
+            Write(field, value)
+        End Sub
+        Protected Function GetBoolean(ByVal field As UAUADODB.Field) As Boolean
+            Return CBool(If(Read(field), False))
+        End Function
+        Protected Sub SetBoolean(ByVal field As UAUADODB.Field, ByVal value As Boolean)
+            Write(field, value)
+        End Sub
+
+        Private Shared Function AsString(ByVal field As UAUADODB.Field) As String
+            Dim v As Object = Read(field)
+            Return If(v Is Nothing, String.Empty, Convert.ToString(v))
+        End Function
+        Protected Function GetStringAsString(ByVal field As UAUADODB.Field) As String
+            Return AsString(field)
+        End Function
+        Protected Function SetStringAsString(ByVal value As String) As String
+            Return value
+        End Function
+        Protected Function GetIntegerAsString(ByVal field As UAUADODB.Field) As String
+            Return AsString(field)
+        End Function
+        Protected Function SetIntegerAsString(ByVal value As String) As Integer
+            Return CInt(value)
+        End Function
+        Protected Function GetLongAsString(ByVal field As UAUADODB.Field) As String
+            Return AsString(field)
+        End Function
+        Protected Function SetLongAsString(ByVal value As String) As Long
+            Return CLng(value)
+        End Function
+        Protected Function GetShortAsString(ByVal field As UAUADODB.Field) As String
+            Return AsString(field)
+        End Function
+        Protected Function SetShortAsString(ByVal value As String) As Short
+            Return CShort(value)
+        End Function
+        Protected Function GetByteAsString(ByVal field As UAUADODB.Field) As String
+            Return AsString(field)
+        End Function
+        Protected Function SetByteAsString(ByVal value As String) As Byte
+            Return CByte(value)
+        End Function
+        Protected Function GetDoubleAsString(ByVal field As UAUADODB.Field) As String
+            Return AsString(field)
+        End Function
+        Protected Function SetDoubleAsString(ByVal value As String) As Double
+            Return CDbl(value)
+        End Function
+        Protected Function GetDecimalAsString(ByVal field As UAUADODB.Field) As String
+            Return AsString(field)
+        End Function
+        Protected Function SetDecimalAsString(ByVal value As String) As Decimal
+            Return CDec(value)
+        End Function
+        Protected Function GetDateTimeAsString(ByVal field As UAUADODB.Field) As String
+            Return AsString(field)
+        End Function
+        Protected Function SetDateTimeAsString(ByVal value As String) As DateTime
+            Return CDate(value)
+        End Function
+        Protected Function GetBooleanAsString(ByVal field As UAUADODB.Field) As String
+            Return AsString(field)
+        End Function
+        Protected Function SetBooleanAsString(ByVal value As String) As Boolean
+            Return CBool(value)
+        End Function
+
+#End Region
+
+#Region "DataTable and items"
+
+        ''' <summary>The rows DefaultView shows, as a DataTable; the current row stays where it was.</summary>
+        Public Function GetDataTable(Optional ByVal tableName As String = "") As DataTable Implements IBusinessEntity.GetDataTable
+            Dim table As New DataTable(If(String.IsNullOrEmpty(tableName), QuerySource, tableName))
+            If Not IsOpen Then Return table
+            For Each f As UAUADODB.Field In _view.Fields
+                table.Columns.Add(f.Name, ClrType(f.Type))
+            Next
+            Dim mark As Object = If(_view.EOF OrElse _view.BOF, Nothing, _view.Bookmark)
+            If _view.RecordCount > 0 Then
+                _view.MoveFirst()
+                While Not _view.EOF
+                    Dim row As DataRow = table.NewRow()
+                    For Each f As UAUADODB.Field In _view.Fields
+                        row(f.Name) = f.Value
+                    Next
+                    table.Rows.Add(row)
+                    _view.MoveNext()
+                End While
+            End If
+            If mark IsNot Nothing Then _view.Bookmark = mark
+            table.AcceptChanges()
+            Return table
+        End Function
+
+        Private Shared Function ClrType(ByVal type As UAUADODB.DataTypeEnum) As Type
+            Select Case type
+                Case UAUADODB.DataTypeEnum.adTinyInt, UAUADODB.DataTypeEnum.adUnsignedTinyInt : Return GetType(Byte)
+                Case UAUADODB.DataTypeEnum.adSmallInt : Return GetType(Short)
+                Case UAUADODB.DataTypeEnum.adInteger : Return GetType(Integer)
+                Case UAUADODB.DataTypeEnum.adBigInt : Return GetType(Long)
+                Case UAUADODB.DataTypeEnum.adSingle : Return GetType(Single)
+                Case UAUADODB.DataTypeEnum.adDouble : Return GetType(Double)
+                Case UAUADODB.DataTypeEnum.adCurrency, UAUADODB.DataTypeEnum.adDecimal, UAUADODB.DataTypeEnum.adNumeric : Return GetType(Decimal)
+                Case UAUADODB.DataTypeEnum.adBoolean : Return GetType(Boolean)
+                Case UAUADODB.DataTypeEnum.adGUID : Return GetType(Guid)
+                Case UAUADODB.DataTypeEnum.adDate, UAUADODB.DataTypeEnum.adDBDate, UAUADODB.DataTypeEnum.adDBTimeStamp : Return GetType(DateTime)
+                Case UAUADODB.DataTypeEnum.adBinary, UAUADODB.DataTypeEnum.adVarBinary, UAUADODB.DataTypeEnum.adLongVarBinary : Return GetType(Byte())
+                Case UAUADODB.DataTypeEnum.adVariant : Return GetType(Object)
+                Case Else : Return GetType(String)
+            End Select
+        End Function
+
+        ''' <summary>
+        ''' The current row copied into item (a new T when none is given): each writable property
+        ''' takes the column of its name, when there is one and it is not null.
+        ''' </summary>
+        Public Function GetToItem(Of T)(Optional ByVal item As T = Nothing) As T Implements IBusinessEntity.GetToItem
+            If item Is Nothing Then item = Activator.CreateInstance(Of T)()
+            If Not IsOpen OrElse _view.EOF OrElse _view.BOF Then Return item
+            For Each f As UAUADODB.Field In _view.Fields
+                SetMember(item, f.Name, f.Value)
+            Next
+            Return item
+        End Function
+
+        Public Function GetToItem(Of T)(ByVal row As DataRow, Optional ByVal item As T = Nothing) As T Implements IBusinessEntity.GetToItem
+            If item Is Nothing Then item = Activator.CreateInstance(Of T)()
+            For Each col As DataColumn In row.Table.Columns
+                SetMember(item, col.ColumnName, row(col))
+            Next
+            Return item
+        End Function
+
+        Public Function GetToList(Of T)(ByVal tabela As DataTable) As List(Of T) Implements IBusinessEntity.GetToList
+            Return FillList(Of T)(tabela)
+        End Function
+
+        Public Function GetToList(Of T)() As List(Of T) Implements IBusinessEntity.GetToList
+            Return FillList(Of T)(GetDataTable())
+        End Function
+
+        Public Function FillList(Of T)(ByVal dt As DataTable) As List(Of T) Implements IBusinessEntity.FillList
+            Dim list As New List(Of T)
+            For Each row As DataRow In dt.Rows
+                list.Add(GetToItem(Of T)(row))
+            Next
+            Return list
+        End Function
+
+        Private Shared Sub SetMember(ByVal item As Object, ByVal name As String, ByVal value As Object)
+            If value Is Nothing OrElse TypeOf value Is DBNull Then Return
+            Dim prop As PropertyInfo = item.GetType().GetProperty(name, BindingFlags.Public Or BindingFlags.Instance Or BindingFlags.IgnoreCase)
+            If prop Is Nothing OrElse Not prop.CanWrite OrElse prop.GetIndexParameters().Length > 0 Then Return
+            Dim target As Type = If(Nullable.GetUnderlyingType(prop.PropertyType), prop.PropertyType)
+            If target.IsEnum Then
+                prop.SetValue(item, [Enum].ToObject(target, value), Nothing)
+            ElseIf target.IsAssignableFrom(value.GetType()) Then
+                prop.SetValue(item, value, Nothing)
+            Else
+                prop.SetValue(item, Convert.ChangeType(value, target, Globalization.CultureInfo.InvariantCulture), Nothing)
+            End If
+        End Sub
+
+#End Region
+
+    End Class
+End Namespace

@@ -1,0 +1,1 @@
+<%@ Application Inherits="UAUApi.WebApiApplication" Language="VB" %>

@@ -1,0 +1,8 @@
+' Delegates and event arguments of the async Completed events of the web service proxies in this folder, as the proxy generator writes them.
+
+Namespace WsNFeConsultar4
+
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "4.7.2558.0")>  _
+    Public Delegate Sub nfeConsultaNFCompletedEventHandler(ByVal sender As Object, ByVal e As nfeConsultaNFCompletedEventArgs)
+
+End Namespace

@@ -1,0 +1,11 @@
+#!/usr/bin/env bash
+# Builds the whole solution once, then publishes UAUApi to out/UAUApi (Global.asax, Web.config, bin/),
+# the folder that xsp4 serves.
+set -euo pipefail
+cd "$(dirname "$0")"
+dotnet build Backend.sln -c Release -nologo -v q -clp:NoSummary "$@"
+site=out/UAUApi
+rm -rf "$site"
+mkdir -p "$site/bin"
+cp 043_UAUApi/src/Global.asax 043_UAUApi/src/Web.config "$site/"
+cp -r 043_UAUApi/src/bin/Release/. "$site/bin/"

@@ -1,0 +1,472 @@
+// Stand-in for the ADODB COM library: Recordset and Field. The rows are held in a DataTable;
+// Filter and Sort pick and order the rows walked, and the rows changed are written back through
+// SqlClient by Update (immediate locks) or UpdateBatch (batch lock).
+using System;
+using System.Collections.Generic;
+using System.Data;
+using System.Data.SqlClient;
+using System.Reflection;
+
+namespace UAUADODB
+{
+    public class RecordsetClass : ADODB.Recordset
+    {
+        private List<DataRow> _view = new List<DataRow>();
+        private int _pos;
+        private bool _open;
+        private object _filter = "";
+        private string _sort = "";
+        private ConnectionClass _conn;
+        private SqlCommand _sourceCommand;
+        private Queue<DataTable> _more = new Queue<DataTable>();
+        private readonly Properties _properties = new Properties();
+        private readonly Fields _fields;
+
+        public RecordsetClass()
+        {
+            Table = new DataTable();
+            _fields = new Fields(this);
+            CursorType = CursorTypeEnum.adOpenForwardOnly;
+            LockType = LockTypeEnum.adLockReadOnly;
+            CursorLocation = CursorLocationEnum.adUseServer;
+        }
+
+        internal DataTable Table { get; private set; }
+
+        /// <summary>Fills the recordset with rows a command read; further result sets wait for NextRecordset.</summary>
+        internal void Load(ConnectionClass conn, List<DataTable> tables, SqlCommand source)
+        {
+            _conn = conn;
+            _sourceCommand = source;
+            _more = new Queue<DataTable>(tables);
+            Table = _more.Count > 0 ? _more.Dequeue() : new DataTable();
+            _open = tables.Count > 0;
+            _filter = "";
+            _sort = "";
+            Rebuild();
+        }
+
+        // ---- position -------------------------------------------------------------------------
+
+        private bool PendingFilter => _filter is FilterGroupEnum || (_filter is int i && i != 0);
+
+        private bool Visible(DataRow r)
+        {
+            if (r.RowState == DataRowState.Detached) return false;
+            return r.RowState != DataRowState.Deleted || PendingFilter;
+        }
+
+        internal void Rebuild()
+        {
+            var rows = new List<DataRow>();
+            int group = _filter is FilterGroupEnum g ? (int)g : _filter is int n ? n : 0;
+            string expr = _filter as string ?? "";
+            if (group == (int)FilterGroupEnum.adFilterPendingRecords || group == (int)FilterGroupEnum.adFilterAffectedRecords)
+            {
+                var dv = new DataView(Table, "", "", DataViewRowState.Added | DataViewRowState.ModifiedCurrent | DataViewRowState.Deleted);
+                foreach (DataRowView v in dv) rows.Add(v.Row);
+            }
+            else if (expr.Trim().Length > 0 || (_sort ?? "").Trim().Length > 0)
+            {
+                var dv = new DataView(Table, expr, _sort ?? "", DataViewRowState.CurrentRows);
+                foreach (DataRowView v in dv) rows.Add(v.Row);
+            }
+            else
+                foreach (DataRow r in Table.Rows) if (r.RowState != DataRowState.Deleted) rows.Add(r);
+            _view = rows;
+            _pos = 0;
+            SkipForward();
+        }
+
+        private void SkipForward() { while (_pos < _view.Count && !Visible(_view[_pos])) _pos++; }
+        private void SkipBackward() { while (_pos >= 0 && _pos < _view.Count && !Visible(_view[_pos])) _pos--; }
+
+        internal DataRow Current
+        {
+            get
+            {
+                if (_pos < 0 || _pos >= _view.Count) throw new InvalidOperationException("Either BOF or EOF is True, or the current record has been deleted. Requested operation requires a current record.");
+                return _view[_pos];
+            }
+        }
+
+        public bool EOF => !_open || _pos >= _view.Count || _view.Count == 0;
+        public bool BOF => !_open || _pos < 0 || _view.Count == 0;
+
+        public int RecordCount
+        {
+            get
+            {
+                if (!_open) throw new InvalidOperationException("Operation is not allowed when the object is closed.");
+                int n = 0;
+                foreach (var r in _view) if (Visible(r)) n++;
+                return n;
+            }
+        }
+
+        public void MoveNext() { if (_pos < _view.Count) _pos++; SkipForward(); }
+        public void MovePrevious() { if (_pos >= 0) _pos--; SkipBackward(); }
+        public void MoveFirst() { _pos = 0; SkipForward(); }
+        public void MoveLast() { _pos = _view.Count - 1; SkipBackward(); }
+
+        public void Move(int NumRecords, object Start = null)
+        {
+            if (Start is BookmarkEnum b && b == BookmarkEnum.adBookmarkFirst) _pos = 0;
+            else if (Start is BookmarkEnum l && l == BookmarkEnum.adBookmarkLast) _pos = _view.Count - 1;
+            else if (Start is DataRow row) _pos = _view.IndexOf(row);
+            _pos = Math.Max(-1, Math.Min(_view.Count, _pos + NumRecords));
+        }
+
+        public object Bookmark
+        {
+            get => Current;
+            set
+            {
+                int i = _view.IndexOf(value as DataRow);
+                if (i < 0) throw new ArgumentException("The bookmark is not valid for this recordset.");
+                _pos = i;
+            }
+        }
+
+        public int AbsolutePosition
+        {
+            get => EOF ? (int)PositionEnum.adPosEOF : BOF ? (int)PositionEnum.adPosBOF : _pos + 1;
+            set { _pos = value - 1; }
+        }
+
+        public int PageSize { get; set; } = 10;
+        public int PageCount => PageSize <= 0 ? -1 : (RecordCount + PageSize - 1) / PageSize;
+        public int MaxRecords { get; set; }
+
+        public object Filter
+        {
+            get => _filter;
+            set { _filter = value is Missing || value == null ? "" : value; Rebuild(); }
+        }
+
+        public string Sort
+        {
+            get => _sort;
+            set { _sort = value ?? ""; if (_open) Rebuild(); }
+        }
+
+        public void Find(string Criteria, int SkipRecords = 0, SearchDirectionEnum SearchDirection = SearchDirectionEnum.adSearchForward, object Start = null)
+        {
+            var hits = new HashSet<DataRow>(Table.Select(Criteria));
+            int step = SearchDirection == SearchDirectionEnum.adSearchBackward ? -1 : 1;
+            if (Start is DataRow row) _pos = _view.IndexOf(row);
+            else if (Start is BookmarkEnum b && b == BookmarkEnum.adBookmarkFirst) _pos = 0;
+            else if (Start is BookmarkEnum l && l == BookmarkEnum.adBookmarkLast) _pos = _view.Count - 1;
+            for (_pos += SkipRecords * step; _pos >= 0 && _pos < _view.Count; _pos += step)
+                if (Visible(_view[_pos]) && hits.Contains(_view[_pos])) return;
+            _pos = step > 0 ? _view.Count : -1;
+        }
+
+        // ---- fields ---------------------------------------------------------------------------
+
+        public Fields Fields => _fields;
+        public Field this[object Index] => _fields[Index];
+
+        public int Status
+        {
+            get
+            {
+                if (EOF || BOF) return (int)RecordStatusEnum.adRecOK;
+                switch (Current.RowState)
+                {
+                    case DataRowState.Added: return (int)RecordStatusEnum.adRecNew;
+                    case DataRowState.Modified: return (int)RecordStatusEnum.adRecModified;
+                    case DataRowState.Deleted: return (int)RecordStatusEnum.adRecDeleted;
+                    case DataRowState.Unchanged: return (int)RecordStatusEnum.adRecUnmodified;
+                    default: return (int)RecordStatusEnum.adRecOK;
+                }
+            }
+        }
+
+        public EditModeEnum EditMode { get; private set; }
+
+        // ---- state ----------------------------------------------------------------------------
+
+        public int State => _open ? (int)ObjectStateEnum.adStateOpen : (int)ObjectStateEnum.adStateClosed;
+        public object Source { get; set; }
+        public CursorTypeEnum CursorType { get; set; }
+        public LockTypeEnum LockType { get; set; }
+        public CursorLocationEnum CursorLocation { get; set; }
+        public Properties Properties => _properties;
+
+        public object ActiveConnection
+        {
+            get => _conn;
+            set
+            {
+                if (value is string cs) { var c = new ConnectionClass(); c.Open(cs); _conn = c; }
+                else _conn = value as ConnectionClass;
+            }
+        }
+
+        /// <summary>
+        /// Opens the rows of Source: an SQL text or table name (run on ActiveConnection), a Command,
+        /// or nothing, which opens the fields appended so far as an empty recordset held in memory.
+        /// </summary>
+        public void Open([System.Runtime.InteropServices.Optional] object Source, [System.Runtime.InteropServices.Optional] object ActiveConnection, CursorTypeEnum CursorType = CursorTypeEnum.adOpenUnspecified, LockTypeEnum LockType = LockTypeEnum.adLockUnspecified, int Options = -1)
+        {
+            if (_open) throw new InvalidOperationException("Operation is not allowed when the object is open.");
+            if (CursorType != CursorTypeEnum.adOpenUnspecified) this.CursorType = CursorType;
+            if (LockType != LockTypeEnum.adLockUnspecified) this.LockType = LockType;
+            if (Source is Missing || Source == null) Source = this.Source;
+            if (!(ActiveConnection is Missing) && ActiveConnection != null) this.ActiveConnection = ActiveConnection;
+            if (Source is Missing || Source == null || (Source is string s0 && s0.Length == 0))
+            {
+                _open = true;
+                Rebuild();
+                return;
+            }
+            this.Source = Source;
+            RecordsetClass filled;
+            if (Source is CommandClass cmd)
+            {
+                if (cmd.ActiveConnection == null) cmd.ActiveConnection = _conn;
+                filled = cmd.Run(out _);
+            }
+            else
+            {
+                if (_conn == null) throw new InvalidOperationException("The connection cannot be used to perform this operation. It is either closed or invalid in this context.");
+                var type = Options == -1 ? CommandTypeEnum.adCmdText : (CommandTypeEnum)(Options & 0x30F);
+                filled = Engine.Run(_conn, Convert.ToString(Source), type, new List<Parameter>(), _conn.CommandTimeout, out _);
+            }
+            var tables = new List<DataTable> { filled.Table };
+            tables.AddRange(filled._more);
+            Load(filled._conn, tables, filled._sourceCommand);
+            _open = true;
+        }
+
+        public void Close()
+        {
+            if (!_open) throw new InvalidOperationException("Operation is not allowed when the object is closed.");
+            _open = false;
+            _view = new List<DataRow>();
+            Table = Table.Clone();
+        }
+
+        public void Requery(int Options = -1)
+        {
+            if (_sourceCommand == null || _conn == null) { Rebuild(); return; }
+            var tables = new List<DataTable>();
+            _sourceCommand.Connection = _conn.Sql;
+            _sourceCommand.Transaction = _conn.Transaction;
+            using (var reader = _sourceCommand.ExecuteReader())
+                do { if (reader.FieldCount > 0) tables.Add(Engine.Read(reader)); } while (reader.NextResult());
+            Table = tables.Count > 0 ? tables[0] : new DataTable();
+            Rebuild();
+        }
+
+        public Recordset NextRecordset([System.Runtime.InteropServices.Optional] ref object RecordsAffected)
+        {
+            if (_more.Count == 0) return null;
+            var rs = new RecordsetClass();
+            var tables = new List<DataTable>(_more);
+            rs.Load(_conn, tables, null);
+            return rs;
+        }
+
+        /// <summary>A second recordset over the same rows: changes made through one show in the other.</summary>
+        public Recordset Clone(LockTypeEnum LockType = LockTypeEnum.adLockUnspecified)
+        {
+            var rs = new RecordsetClass { Table = Table, _open = _open, _conn = _conn, _sourceCommand = _sourceCommand, CursorType = CursorType, LockType = LockType == LockTypeEnum.adLockUnspecified ? this.LockType : LockType, CursorLocation = CursorLocation };
+            rs.Rebuild();
+            return rs;
+        }
+
+        public void Save([System.Runtime.InteropServices.Optional] object Destination, PersistFormatEnum PersistFormat = PersistFormatEnum.adPersistADTG)
+        {
+            if (Destination is string path)
+            {
+                if (string.IsNullOrEmpty(Table.TableName)) Table.TableName = "Recordset";
+                Table.WriteXml(path, XmlWriteMode.WriteSchema);
+            }
+        }
+
+        // ---- changes --------------------------------------------------------------------------
+
+        private bool Immediate => LockType == LockTypeEnum.adLockOptimistic || LockType == LockTypeEnum.adLockPessimistic;
+
+        public void AddNew([System.Runtime.InteropServices.Optional] object FieldList, [System.Runtime.InteropServices.Optional] object Values)
+        {
+            if (!_open) throw new InvalidOperationException("Operation is not allowed when the object is closed.");
+            var row = Table.NewRow();
+            Table.Rows.Add(row);
+            _view.Add(row);
+            _pos = _view.Count - 1;
+            EditMode = EditModeEnum.adEditAdd;
+            SetValues(FieldList, Values);
+        }
+
+        private void SetValues(object fieldList, object values)
+        {
+            if (fieldList is Missing || fieldList == null) return;
+            if (fieldList is Array names)
+            {
+                var vals = (Array)values;
+                for (int i = 0; i < names.Length; i++) _fields[names.GetValue(i)].Value = vals.GetValue(i);
+            }
+            else _fields[fieldList].Value = values;
+        }
+
+        public void Update([System.Runtime.InteropServices.Optional] object Fields, [System.Runtime.InteropServices.Optional] object Values)
+        {
+            SetValues(Fields, Values);
+            var row = Current;
+            EditMode = EditModeEnum.adEditNone;
+            if (Immediate && _conn != null && _sourceCommand != null) WriteBack(new[] { row });
+        }
+
+        public void CancelUpdate()
+        {
+            if (EOF || BOF) return;
+            var row = Current;
+            if (EditMode == EditModeEnum.adEditAdd) { row.Table.Rows.Remove(row); _view.RemoveAt(_pos); }
+            else if (EditMode != EditModeEnum.adEditNone) row.RejectChanges();
+            EditMode = EditModeEnum.adEditNone;
+        }
+
+        public void Delete(AffectEnum AffectRecords = AffectEnum.adAffectCurrent)
+        {
+            foreach (var row in Affected(AffectRecords))
+            {
+                if (row.RowState == DataRowState.Deleted || row.RowState == DataRowState.Detached) continue;
+                row.Delete();
+                if (Immediate && _conn != null && _sourceCommand != null && row.RowState == DataRowState.Deleted) WriteBack(new[] { row });
+            }
+        }
+
+        public void UpdateBatch(AffectEnum AffectRecords = AffectEnum.adAffectAll)
+        {
+            var rows = new List<DataRow>();
+            foreach (var r in Affected(AffectRecords))
+                if (r.RowState == DataRowState.Added || r.RowState == DataRowState.Modified || r.RowState == DataRowState.Deleted) rows.Add(r);
+            if (_conn != null && _sourceCommand != null && _conn.State == (int)ObjectStateEnum.adStateOpen) WriteBack(rows.ToArray());
+            else foreach (var r in rows) r.AcceptChanges();
+        }
+
+        public void CancelBatch(AffectEnum AffectRecords = AffectEnum.adAffectAll)
+        {
+            foreach (var r in Affected(AffectRecords))
+                if (r.RowState != DataRowState.Unchanged && r.RowState != DataRowState.Detached) r.RejectChanges();
+        }
+
+        private IEnumerable<DataRow> Affected(AffectEnum affect)
+        {
+            if (affect == AffectEnum.adAffectCurrent) return new[] { Current };
+            var list = new List<DataRow>();
+            foreach (var r in affect == AffectEnum.adAffectGroup ? _view : new List<DataRow>(Table.Rows.Cast())) list.Add(r);
+            return list;
+        }
+
+        /// <summary>Writes the changed rows to the table the source command reads, in the connection's transaction.</summary>
+        private void WriteBack(DataRow[] rows)
+        {
+            if (rows.Length == 0) return;
+            _conn.EnsureOpen();
+            var select = _sourceCommand.Clone();
+            select.Connection = _conn.Sql;
+            select.Transaction = _conn.Transaction;
+            using (var da = new SqlDataAdapter(select))
+            using (var cb = new SqlCommandBuilder(da))
+            {
+                da.InsertCommand = cb.GetInsertCommand(true);
+                da.UpdateCommand = cb.GetUpdateCommand(true);
+                da.DeleteCommand = cb.GetDeleteCommand(true);
+                foreach (var c in new[] { da.InsertCommand, da.UpdateCommand, da.DeleteCommand }) c.Transaction = _conn.Transaction;
+                da.Update(rows);
+            }
+        }
+
+        /// <summary>Refreshes the current row from the "Resync Command" property, when one is set.</summary>
+        public void Resync(AffectEnum AffectRecords = AffectEnum.adAffectAll, ResyncEnum ResyncValues = ResyncEnum.adResyncAllValues)
+        {
+            var text = _properties["Resync Command"].Value as string;
+            if (string.IsNullOrEmpty(text) || _conn == null || EOF || BOF) return;
+            var fresh = Engine.Run(_conn, text, CommandTypeEnum.adCmdText, new List<Parameter>(), _conn.CommandTimeout, out _);
+            if (fresh.Table.Rows.Count == 0) return;
+            var row = Current;
+            foreach (DataColumn c in fresh.Table.Columns)
+                if (Table.Columns.Contains(c.ColumnName)) row[c.ColumnName] = fresh.Table.Rows[0][c];
+            row.AcceptChanges();
+        }
+    }
+
+    internal static class RowsExtensions
+    {
+        public static IEnumerable<DataRow> Cast(this DataRowCollection rows) { foreach (DataRow r in rows) yield return r; }
+    }
+
+    public class FieldClass : ADODB.Field
+    {
+        private readonly RecordsetClass _rs;
+        private readonly int _index;
+        private readonly Properties _properties = new Properties();
+
+        internal FieldClass(RecordsetClass rs, int index) { _rs = rs; _index = index; }
+
+        private DataColumn Column => _rs.Table.Columns[_index];
+
+        public string Name => Column.ColumnName;
+
+        public object Value
+        {
+            get
+            {
+                var row = _rs.Current;
+                if (row.RowState == DataRowState.Detached) return DBNull.Value;
+                return row.RowState == DataRowState.Deleted ? row[_index, DataRowVersion.Original] : row[_index];
+            }
+            set
+            {
+                var row = _rs.Current;
+                object v = value == null || value is Missing ? DBNull.Value : value;
+                if (v != DBNull.Value && Column.DataType != typeof(object) && v.GetType() != Column.DataType)
+                    v = Column.DataType == typeof(Guid) ? new Guid(Convert.ToString(v)) : Convert.ChangeType(v, Column.DataType);
+                row[_index] = v;
+            }
+        }
+
+        public object OriginalValue
+        {
+            get
+            {
+                var row = _rs.Current;
+                return row.HasVersion(DataRowVersion.Original) ? row[_index, DataRowVersion.Original] : DBNull.Value;
+            }
+        }
+
+        public object UnderlyingValue => OriginalValue;
+
+        public DataTypeEnum Type => Column.ExtendedProperties["adType"] is DataTypeEnum t ? t : TypeMap.FromClr(Column.DataType);
+
+        public int DefinedSize
+        {
+            get => Column.MaxLength > 0 ? Column.MaxLength : Column.ExtendedProperties["size"] is int s ? s : 0;
+            set { }
+        }
+
+        public int ActualSize
+        {
+            get
+            {
+                var v = Value;
+                return v is string s ? s.Length : v is byte[] b ? b.Length : v == DBNull.Value ? 0 : DefinedSize;
+            }
+        }
+
+        public byte Precision { get; set; }
+        public byte NumericScale { get; set; }
+
+        public int Attributes
+        {
+            get => (int)FieldAttributeEnum.adFldUpdatable | (Column.ExtendedProperties["nullable"] is bool n && !n ? 0 : (int)(FieldAttributeEnum.adFldIsNullable | FieldAttributeEnum.adFldMayBeNull));
+            set { }
+        }
+
+        public Properties Properties => _properties;
+    }
+}
