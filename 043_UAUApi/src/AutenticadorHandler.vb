@@ -83,7 +83,7 @@ Public Class AutenticadorHandler
 
                 tokenValue = headerValues.ElementAt(0)
 
-                lDadosToken = lToken.ValidarToken(CStr(tokenValue), Token.TipoToken.Uau, urlPai)
+                lDadosToken = lToken.ValidarToken(CStr(tokenValue), Token.TipoToken.autenticacao, urlPai)
             End If
 
             If lDadosToken.valido = False Then

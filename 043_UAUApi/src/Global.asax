@@ -1,1 +1,1 @@
-<%@ Application Inherits="UAUApi.WebApiApplication" Language="VB" %>
+<%@ Application Inherits="UAUApi.WebApiApplication" Language="C#" %>

@@ -24,20 +24,20 @@ Public Class GlobalFilter
 
         Dim TokenTalledex As IEnumerable(Of String) = Nothing, TokenIntegracao As IEnumerable(Of String) = Nothing
 
-        actionContext.Request.Headers.TryGetValues(Constantes.TAG_HEADER_AUTORIZATION_TALLEDEX, TokenTalledex)
-        actionContext.Request.Headers.TryGetValues(Constantes.TAG_HEADER_INTEGRATION_TALLEDEX, TokenIntegracao)
+        actionContext.Request.Headers.TryGetValues(Dradevio.Utils.Classes.Constantes.TAG_HEADER_AUTORIZATION_TALLEDEX, TokenTalledex)
+        actionContext.Request.Headers.TryGetValues(Dradevio.Utils.Classes.Constantes.TAG_HEADER_INTEGRATION_TALLEDEX, TokenIntegracao)
 
         If TokenTalledex Is Nothing AndAlso TokenIntegracao Is Nothing AndAlso GlobalFilter.ControllerIntegracaoWebhook(actionContext.ControllerContext.ControllerDescriptor.ControllerType) Then
             'Inclui o token talledex no request.
-            actionContext.Request.Headers.Add(Constantes.TAG_HEADER_AUTORIZATION_TALLEDEX, UAUApi.Client.UAUApiServRequest.token)
-            actionContext.Request.Headers.TryGetValues(Constantes.TAG_HEADER_AUTORIZATION_TALLEDEX, TokenTalledex)
+            actionContext.Request.Headers.Add(Dradevio.Utils.Classes.Constantes.TAG_HEADER_AUTORIZATION_TALLEDEX, UAUApi.Client.UAUApiServRequest.token)
+            actionContext.Request.Headers.TryGetValues(Dradevio.Utils.Classes.Constantes.TAG_HEADER_AUTORIZATION_TALLEDEX, TokenTalledex)
         End If
 
         Dim TokenCliente As IEnumerable(Of String) = Nothing
-        actionContext.Request.Headers.TryGetValues(Constantes.TAG_HEADER_AUTORIZATION, TokenCliente)
+        actionContext.Request.Headers.TryGetValues(Dradevio.Utils.Classes.Constantes.TAG_HEADER_AUTORIZATION, TokenCliente)
 
-        Dim TokenGeral = New UAU.Utils.Token
-        Dim retornoToken As UAU.Utils.Token.TokenData = New UAU.Utils.Token.TokenData()
+        Dim TokenGeral = New Dradevio.Utils.Token
+        Dim retornoToken As Dradevio.Utils.Token.TokenData = New Dradevio.Utils.Token.TokenData()
 
         Dim unAnonymous = False, unIntegracao = False
 
@@ -47,8 +47,8 @@ Public Class GlobalFilter
                 unAnonymous = True
                 If TokenIntegracao IsNot Nothing Then
 
-                    retornoToken = New UAU.Utils.Token.TokenData()
-                    retornoToken = TokenGeral.ValidarToken(TokenIntegracao.ElementAt(0), UAU.Utils.Token.TipoToken.integracao, Nothing)
+                    retornoToken = New Dradevio.Utils.Token.TokenData()
+                    retornoToken = TokenGeral.ValidarToken(TokenIntegracao.ElementAt(0), Dradevio.Utils.Token.TipoToken.integracao, Nothing)
 
                     If retornoToken.valido = False Then
                         actionContext.Response = ResponseHandler.NaoAutorizado("Token de integração inválido!", "").Message
@@ -66,8 +66,8 @@ Public Class GlobalFilter
                     ElseIf TokenTalledex IsNot Nothing Then
 
                         'Se Token for integracaoTALLEDEX
-                        retornoToken = New UAU.Utils.Token.TokenData
-                        retornoToken = TokenGeral.ValidarToken(TokenTalledex.ElementAt(0), UAU.Utils.Token.TipoToken.talledex, Nothing)
+                        retornoToken = New Dradevio.Utils.Token.TokenData
+                        retornoToken = TokenGeral.ValidarToken(TokenTalledex.ElementAt(0), Dradevio.Utils.Token.TipoToken.privado, Nothing)
 
                         'Caso não consiga Validar, nao será permitido Acessar.
                         If retornoToken.valido = False Then
@@ -86,8 +86,8 @@ Public Class GlobalFilter
 
                 If TokenIntegracao IsNot Nothing Then
 
-                    retornoToken = New UAU.Utils.Token.TokenData()
-                    retornoToken = TokenGeral.ValidarToken(TokenIntegracao.ElementAt(0), UAU.Utils.Token.TipoToken.integracao, Nothing)
+                    retornoToken = New Dradevio.Utils.Token.TokenData()
+                    retornoToken = TokenGeral.ValidarToken(TokenIntegracao.ElementAt(0), Dradevio.Utils.Token.TipoToken.integracao, Nothing)
 
                     If retornoToken.valido = False Then
                         actionContext.Response = ResponseHandler.NaoAutorizado("Token de integração inválido!", "").Message
@@ -105,8 +105,8 @@ Public Class GlobalFilter
                     ElseIf TokenTalledex IsNot Nothing Then
 
                         'Se Token for integracaoTALLEDEX
-                        retornoToken = New UAU.Utils.Token.TokenData
-                        retornoToken = TokenGeral.ValidarToken(TokenTalledex.ElementAt(0), UAU.Utils.Token.TipoToken.talledex, Nothing)
+                        retornoToken = New Dradevio.Utils.Token.TokenData
+                        retornoToken = TokenGeral.ValidarToken(TokenTalledex.ElementAt(0), Dradevio.Utils.Token.TipoToken.privado, Nothing)
 
                         'Caso não consiga Validar, nao será permitido Acessar.
                         If retornoToken.valido = False Then
@@ -122,8 +122,8 @@ Public Class GlobalFilter
             If unAnonymous = False And unIntegracao = False Then
                 If TokenTalledex IsNot Nothing Then
                     'Se Token for integracaoTALLEDEX
-                    retornoToken = New UAU.Utils.Token.TokenData
-                    retornoToken = TokenGeral.ValidarToken(TokenTalledex.ElementAt(0), UAU.Utils.Token.TipoToken.talledex, Nothing)
+                    retornoToken = New Dradevio.Utils.Token.TokenData
+                    retornoToken = TokenGeral.ValidarToken(TokenTalledex.ElementAt(0), Dradevio.Utils.Token.TipoToken.privado, Nothing)
 
                     'Caso não consiga Validar, nao será permitido Acessar.
                     If retornoToken.valido = False Then
@@ -161,8 +161,8 @@ Public Class GlobalFilter
                 Dim resultDesenvolvedor As String = TokenGeral.RetornaCodigoDesenvolvedor(retornoToken.payload)
 
                 'Decodificar token de cliente para identificar se foi criado do Desenvolvedor informado.
-                Dim retornoTokenCliente = New UAU.Utils.Token.TokenData()
-                retornoTokenCliente = TokenGeral.ValidarToken(TokenCliente.ElementAt(0), UAU.Utils.Token.TipoToken.autorizacao, Nothing)
+                Dim retornoTokenCliente = New Dradevio.Utils.Token.TokenData()
+                retornoTokenCliente = TokenGeral.ValidarToken(TokenCliente.ElementAt(0), Dradevio.Utils.Token.TipoToken.autenticacao, Nothing)
 
                 Dim resultDesenvolvedorCliente As String = TokenGeral.RetornaCodigoDesenvolvedor(retornoTokenCliente.payload)
 

@@ -3,7 +3,7 @@ namespace Talledex.UAU.Dal.Integracoes.Services.SqlServer
     using System;
     using System.Collections.Generic;
     using System.Data;
-    using Dapper;
+    using global::Dapper;
     using Talledex.UAU.Dal.Contracts.Services;
     using Talledex.UAU.Dal.Core.SqlServer.Contracts;
     using Talledex.UAU.Dal.Dapper.Attributes;

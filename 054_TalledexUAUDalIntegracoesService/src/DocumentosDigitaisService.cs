@@ -29,7 +29,7 @@ namespace Talledex.UAU.Dal.Integracoes.Services.SqlServer
 
         public IEnumerable<IIntegracaoConfig> ConsultarConfiguracao(string nome_int)
         {
-            IEnumerable<IntegracaoConfig> results = null;
+            IEnumerable<IIntegracaoConfig> results = null;
 
             // Only configurations whose parent integration is active are returned.
             var x = "SELECT IntegracaoConfig.* FROM IntegracaoConfig INNER JOIN Integracao         ON Integracao.Num_int = IntegracaoConfig.NumInt_intc WHERE Integracao.Nome_int = @Nome_int AND Integracao.Ativo_int = @Ativo_int";
@@ -41,7 +41,7 @@ namespace Talledex.UAU.Dal.Integracoes.Services.SqlServer
         }
         public IEnumerable<IIntegracaoOpcoesAvancadas> ConsultarOpcoesAvancadas(string servico)
         {
-            IEnumerable<IntegracaoOpcoesAvancadas> results = null;
+            IEnumerable<IIntegracaoOpcoesAvancadas> results = null;
 
             var x = @"SELECT * FROM IntegracaoOpcoesAvancadas 
                             WHERE IntegracaoOpcoesAvancadas.Servico_ioa = @Servico";

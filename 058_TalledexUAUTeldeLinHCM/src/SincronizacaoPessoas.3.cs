@@ -24,7 +24,7 @@ using Talledex.Db.Integracao;
 
 namespace Talledex.UAU.TeldeLin.HCM
 {
-	internal class SincronizacaoPessoas : SincronizadorHCM, ISincronizacaoPessoas
+	internal partial class SincronizacaoPessoas : SincronizadorHCM, ISincronizacaoPessoas
 	{
 
 		private void ConsultaTabelaContaDependente(Dictionary<ChaveDepHCM, integracoesConsultarPendenciasOutOcorrencia> ListaInsert)

@@ -4,7 +4,7 @@ using System.Collections.Generic;
 using System.Linq;
 namespace Talledex.UAU.TeldeLin.HCM
 {
-	internal class SincronizacaoPessoas : SincronizadorHCM, ISincronizacaoPessoas, ISincronizadorHCM
+	internal partial class SincronizacaoPessoas : SincronizadorHCM, ISincronizacaoPessoas, ISincronizadorHCM
 	{
 		private void IncluaValoresCalculadosFunc(IDictionary<string, string> value)
 		{

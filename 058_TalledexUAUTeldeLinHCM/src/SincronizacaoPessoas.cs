@@ -9,7 +9,7 @@ namespace Talledex.UAU.TeldeLin.HCM
 {
     using Senior = Talledex.UAU.TeldeLin.Senior.PendenciasHCM;
 
-    internal class SincronizacaoPessoas : SincronizadorHCM, ISincronizacaoPessoas
+    internal partial class SincronizacaoPessoas : SincronizadorHCM, ISincronizacaoPessoas
     {
         private bool ApenasEnderecoSelecionado;
 

@@ -4,7 +4,6 @@ Imports Talledex.UAU.Comp
 ''' Only regEMP is created here. Every record property declared below starts as Nothing and must
 ''' be assigned before use.
 ''' </summary>
-<System.Runtime.InteropServices.ClassInterface(System.Runtime.InteropServices.ClassInterfaceType.None)>
 <Microsoft.VisualBasic.ComClass()>
 Public Class DIEFRecolhimentoNormal_CE
     Inherits DIEFbase

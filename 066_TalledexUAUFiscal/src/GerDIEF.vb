@@ -7,7 +7,6 @@ Imports UAUADODB
 ''' Builds the DIEF text files for Ceará and Pará and hands the text to the save dialog; ComClass
 ''' exposes the public members to COM clients.
 ''' </summary>
-<ClassInterface(ClassInterfaceType.None)> _
 <ComClass()> _
 Public Class GerDIEF
     Implements System.IDisposable

@@ -2,7 +2,6 @@ Imports System.Runtime.InteropServices
 Imports Talledex.UAU.Comp
 Imports Talledex.UAU.Comp.Utilitarios.Web.XML
 Imports Talledex.UAU.Comp.Utilitarios
-<ClassInterface(ClassInterfaceType.None)> _
 <ComClass()> _
 Public Class GerDMS
     Implements IDisposable

@@ -11,7 +11,6 @@ Imports Talledex.UAU.Comp.Utilitarios.Excel
 Imports Talledex.UAU.Fiscal.Importacao
 Imports Talledex.UAU.Fiscal.Impostos
 
-<ClassInterface(ClassInterfaceType.None)>
 <ComClass()>
 Public Class GerLancamentoFiscalImp
     Implements IDisposable

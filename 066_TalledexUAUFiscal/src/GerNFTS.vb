@@ -7,10 +7,8 @@ Imports UAUADODB
 Imports System.Runtime.InteropServices
 
 ''' <summary>
-''' This class is exposed to COM through ComClass, and ClassInterface None suppresses the automatic
-''' class interface.
+''' This class is exposed to COM through ComClass.
 ''' </summary>
-<ClassInterface(ClassInterfaceType.None)>
 <ComClass()>
 Public Class GerNFTS
     Implements IDisposable

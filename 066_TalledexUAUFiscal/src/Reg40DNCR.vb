@@ -5,7 +5,6 @@ Imports System.Runtime.InteropServices
 ''' COM-visible class. Its public properties are what COM clients see, so renaming or removing one
 ''' affects those clients.
 ''' </summary>
-<ClassInterface(ClassInterfaceType.None)>
 <ComClass()>
 Public Class Reg40DNCR
     Implements IRegistroBase

@@ -1,11 +1,9 @@
 Imports System.Runtime.InteropServices
 
 ''' <summary>
-''' ClassInterfaceType.None leaves COM clients with only the interface ComClass builds from the
-''' public members. Renaming, removing or reordering a public member changes what compiled COM
-''' clients bind to.
+''' COM clients see the interface ComClass builds from the public members. Renaming, removing or
+''' reordering a public member changes what compiled COM clients bind to.
 ''' </summary>
-<ClassInterface(ClassInterfaceType.None)>
 <ComClass()>
 Public Class ResultadoApuracaoICMS
     Implements IDisposable
@@ -104,7 +102,6 @@ Public Class ResultadoApuracaoICMS
 
 #Region " Classes "
 
-    <ClassInterface(ClassInterfaceType.None)>
     <ComClass()>
     Public Class NotasFiscaisEntDifICMS
 
@@ -254,7 +251,6 @@ Public Class ResultadoApuracaoICMS
 
     End Class
 
-    <ClassInterface(ClassInterfaceType.None)>
     <ComClass()>
     Public Class ItensNotasFiscaisDifICMS
 

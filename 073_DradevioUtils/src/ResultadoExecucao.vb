@@ -1,7 +1,6 @@
 Imports System.Runtime.InteropServices
 Imports System.Text
 
-<ClassInterface(ClassInterfaceType.None)>
 <ComClass()>
 Public Class ResultadoExecucao
 

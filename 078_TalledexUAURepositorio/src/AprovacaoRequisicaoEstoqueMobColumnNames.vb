@@ -26,10 +26,9 @@ Partial Public MustInherit Class _AprovacaoRequisicaoEstoqueMob
 
 	''' <summary>
 	''' Exposes the same names as instance properties for COM callers. Shared constants are not
-	''' visible through COM, and ClassInterfaceType.None together with ComClass lets the generated
+	''' visible through COM, and ComClass lets the generated
 	''' COM interface describe the class instead.
 	''' </summary>
-	<ClassInterface(ClassInterfaceType.None)> _
 	<ComClass()> _
 	Public Class AprovacaoRequisicaoEstoqueMobColumnNames
 

@@ -38,7 +38,7 @@ Get
 	' Every read of a tear-off property adds a new parameter to the query. The
 	' WhereClause properties cache the first one, so use those unless several
 	' conditions on one column are wanted.
-	Dim where As WhereParameter = New WhereParameter(ColumnNames.NumCspc_cdemp, Parameters.NumCspc_cdemp, WhereParameter.Operand.EqualsTo)
+	Dim where As WhereParameter = New WhereParameter(ColumnNames.NumCspc_cdemp, Parameters.NumCspc_cdemp, WhereParameter.Operand.Equal)
 	Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
 	Return where
 End Get
@@ -46,7 +46,7 @@ End Property
 
 Public ReadOnly Property CodigoDem_cdemp() As WhereParameter
 Get
-	Dim where As WhereParameter = New WhereParameter(ColumnNames.CodigoDem_cdemp, Parameters.CodigoDem_cdemp, WhereParameter.Operand.EqualsTo)
+	Dim where As WhereParameter = New WhereParameter(ColumnNames.CodigoDem_cdemp, Parameters.CodigoDem_cdemp, WhereParameter.Operand.Equal)
 	Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
 	Return where
 End Get
@@ -54,7 +54,7 @@ End Property
 
 Public ReadOnly Property Parte_cdemp() As WhereParameter
 Get
-	Dim where As WhereParameter = New WhereParameter(ColumnNames.Parte_cdemp, Parameters.Parte_cdemp, WhereParameter.Operand.EqualsTo)
+	Dim where As WhereParameter = New WhereParameter(ColumnNames.Parte_cdemp, Parameters.Parte_cdemp, WhereParameter.Operand.Equal)
 	Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
 	Return where
 End Get
@@ -62,7 +62,7 @@ End Property
 
 Public ReadOnly Property TipoDemonstrativo_cdemp() As WhereParameter
 Get
-	Dim where As WhereParameter = New WhereParameter(ColumnNames.TipoDemonstrativo_cdemp, Parameters.TipoDemonstrativo_cdemp, WhereParameter.Operand.EqualsTo)
+	Dim where As WhereParameter = New WhereParameter(ColumnNames.TipoDemonstrativo_cdemp, Parameters.TipoDemonstrativo_cdemp, WhereParameter.Operand.Equal)
 	Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
 	Return where
 End Get
@@ -70,7 +70,7 @@ End Property
 
 Public ReadOnly Property UsrCad_cdemp() As WhereParameter
 Get
-	Dim where As WhereParameter = New WhereParameter(ColumnNames.UsrCad_cdemp, Parameters.UsrCad_cdemp, WhereParameter.Operand.EqualsTo)
+	Dim where As WhereParameter = New WhereParameter(ColumnNames.UsrCad_cdemp, Parameters.UsrCad_cdemp, WhereParameter.Operand.Equal)
 	Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
 	Return where
 End Get
@@ -78,7 +78,7 @@ End Property
 
 Public ReadOnly Property DataCad_cdemp() As WhereParameter
 Get
-	Dim where As WhereParameter = New WhereParameter(ColumnNames.DataCad_cdemp, Parameters.DataCad_cdemp, WhereParameter.Operand.EqualsTo)
+	Dim where As WhereParameter = New WhereParameter(ColumnNames.DataCad_cdemp, Parameters.DataCad_cdemp, WhereParameter.Operand.Equal)
 	Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
 	Return where
 End Get
@@ -86,7 +86,7 @@ End Property
 
 Public ReadOnly Property TipoLancamento_cdemp() As WhereParameter
 Get
-	Dim where As WhereParameter = New WhereParameter(ColumnNames.TipoLancamento_cdemp, Parameters.TipoLancamento_cdemp, WhereParameter.Operand.EqualsTo)
+	Dim where As WhereParameter = New WhereParameter(ColumnNames.TipoLancamento_cdemp, Parameters.TipoLancamento_cdemp, WhereParameter.Operand.Equal)
 	Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
 	Return where
 End Get
@@ -979,7 +979,7 @@ Get
                     
                 Else
                 
-                    dim where As JoinCondition = New JoinCondition(ColumnNames.NumCspc_cdemp, Parameters.NumCspc_cdemp, "", WhereParameter.Operand.EqualsTo, False, Nothing, "ConfigSPEDPisCofinsDemonstrativoParte")
+                    dim where As JoinCondition = New JoinCondition(ColumnNames.NumCspc_cdemp, Parameters.NumCspc_cdemp, "", WhereParameter.Operand.Equal, False, Nothing, "ConfigSPEDPisCofinsDemonstrativoParte")
               Me._clause.AddJoinCondition(where)
                     
               Return where
@@ -998,7 +998,7 @@ Get
                     
                 Else
                 
-                    dim where As JoinCondition = New JoinCondition(ColumnNames.CodigoDem_cdemp, Parameters.CodigoDem_cdemp, "", WhereParameter.Operand.EqualsTo, False, Nothing, "ConfigSPEDPisCofinsDemonstrativoParte")
+                    dim where As JoinCondition = New JoinCondition(ColumnNames.CodigoDem_cdemp, Parameters.CodigoDem_cdemp, "", WhereParameter.Operand.Equal, False, Nothing, "ConfigSPEDPisCofinsDemonstrativoParte")
               Me._clause.AddJoinCondition(where)
                     
               Return where
@@ -1017,7 +1017,7 @@ Get
                     
                 Else
                 
-                    dim where As JoinCondition = New JoinCondition(ColumnNames.Parte_cdemp, Parameters.Parte_cdemp, "", WhereParameter.Operand.EqualsTo, False, Nothing, "ConfigSPEDPisCofinsDemonstrativoParte")
+                    dim where As JoinCondition = New JoinCondition(ColumnNames.Parte_cdemp, Parameters.Parte_cdemp, "", WhereParameter.Operand.Equal, False, Nothing, "ConfigSPEDPisCofinsDemonstrativoParte")
               Me._clause.AddJoinCondition(where)
                     
               Return where
@@ -1036,7 +1036,7 @@ Get
                     
                 Else
                 
-                    dim where As JoinCondition = New JoinCondition(ColumnNames.TipoDemonstrativo_cdemp, Parameters.TipoDemonstrativo_cdemp, "", WhereParameter.Operand.EqualsTo, False, Nothing, "ConfigSPEDPisCofinsDemonstrativoParte")
+                    dim where As JoinCondition = New JoinCondition(ColumnNames.TipoDemonstrativo_cdemp, Parameters.TipoDemonstrativo_cdemp, "", WhereParameter.Operand.Equal, False, Nothing, "ConfigSPEDPisCofinsDemonstrativoParte")
               Me._clause.AddJoinCondition(where)
                     
               Return where
@@ -1055,7 +1055,7 @@ Get
                     
                 Else
                 
-                    dim where As JoinCondition = New JoinCondition(ColumnNames.UsrCad_cdemp, Parameters.UsrCad_cdemp, "", WhereParameter.Operand.EqualsTo, False, Nothing, "ConfigSPEDPisCofinsDemonstrativoParte")
+                    dim where As JoinCondition = New JoinCondition(ColumnNames.UsrCad_cdemp, Parameters.UsrCad_cdemp, "", WhereParameter.Operand.Equal, False, Nothing, "ConfigSPEDPisCofinsDemonstrativoParte")
               Me._clause.AddJoinCondition(where)
                     
               Return where
@@ -1074,7 +1074,7 @@ Get
                     
                 Else
                 
-                    dim where As JoinCondition = New JoinCondition(ColumnNames.DataCad_cdemp, Parameters.DataCad_cdemp, "", WhereParameter.Operand.EqualsTo, False, Nothing, "ConfigSPEDPisCofinsDemonstrativoParte")
+                    dim where As JoinCondition = New JoinCondition(ColumnNames.DataCad_cdemp, Parameters.DataCad_cdemp, "", WhereParameter.Operand.Equal, False, Nothing, "ConfigSPEDPisCofinsDemonstrativoParte")
               Me._clause.AddJoinCondition(where)
                     
               Return where
@@ -1093,7 +1093,7 @@ Get
                     
                 Else
                 
-                    dim where As JoinCondition = New JoinCondition(ColumnNames.TipoLancamento_cdemp, Parameters.TipoLancamento_cdemp, "", WhereParameter.Operand.EqualsTo, False, Nothing, "ConfigSPEDPisCofinsDemonstrativoParte")
+                    dim where As JoinCondition = New JoinCondition(ColumnNames.TipoLancamento_cdemp, Parameters.TipoLancamento_cdemp, "", WhereParameter.Operand.Equal, False, Nothing, "ConfigSPEDPisCofinsDemonstrativoParte")
               Me._clause.AddJoinCondition(where)
                     
               Return where
@@ -1256,7 +1256,7 @@ Return Me._joinparameter.JoinConditions.Item(ColumnName)
 
 End If
 
-Dim condition As JoinCondition = New JoinCondition(ColumnName, ColumnParameter, "", WhereParameter.Operand.EqualsTo, False, Nothing, Nothing)
+Dim condition As JoinCondition = New JoinCondition(ColumnName, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
 _joinparameter.AddJoinCondition(condition)
 
 Return condition

@@ -9,7 +9,7 @@ Imports System
 <System.Runtime.InteropServices.ClassInterface(System.Runtime.InteropServices.ClassInterfaceType.AutoDual)> _
 Public Class ContasReceber
 	Inherits _ContasReceber
-	Implements Talledex.UAU.DAL.IListable
+	Implements IListable
 	
 	Public Sub CarregarConsulta(ByVal query As String)
 		Me.LoadFromSql(query)
@@ -18,7 +18,7 @@ Public Class ContasReceber
 	''' <summary>
 	''' This is the row count of the last load.
 	''' </summary>
-	Public ReadOnly Property QuantidadeRegistros() As Integer Implements DAL.IListable.QuantidadeRegistros
+	Public ReadOnly Property QuantidadeRegistros() As Integer Implements IListable.QuantidadeRegistros
 		Get
 			Return MyBase.RowCount
 		End Get
@@ -27,7 +27,7 @@ Public Class ContasReceber
 	''' <summary>
 	''' This is Private, so it is reachable only through an IListable reference.
 	''' </summary>
-	Private ReadOnly Property Registros() As DAL.UAUrecordset Implements DAL.IListable.Registros
+	Private ReadOnly Property Registros() As DAL.UAUrecordset Implements IListable.Registros
 		Get
 			Return Me.DefaultView
 		End Get

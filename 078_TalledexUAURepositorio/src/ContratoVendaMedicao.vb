@@ -9,7 +9,7 @@ Imports System
 <System.Runtime.InteropServices.ClassInterface(System.Runtime.InteropServices.ClassInterfaceType.AutoDual)> _
 Public Class ContratoVendaMedicao
 	Inherits _ContratoVendaMedicao
-	Implements Talledex.UAU.DAL.IListable
+	Implements IListable
 	
 	
 	Public Sub CarregarConsulta(ByVal query As String)

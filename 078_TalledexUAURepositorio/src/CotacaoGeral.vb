@@ -27,7 +27,7 @@ Public MustInherit Class _CotacaoGeral
 			Get
 				' Each read creates and registers a new parameter. The caching properties of
 				' WhereClause make repeated use of one column register only once.
-				Dim where As WhereParameter = New WhereParameter(ColumnNames.Num_CotG, Parameters.Num_CotG, WhereParameter.Operand.eEQUAL)
+				Dim where As WhereParameter = New WhereParameter(ColumnNames.Num_CotG, Parameters.Num_CotG, WhereParameter.Operand.Equal)
 				Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
 				Return where
 			End Get
@@ -35,7 +35,7 @@ Public MustInherit Class _CotacaoGeral
 
  		Public ReadOnly Property Descricao_CotG() As WhereParameter
 			Get
-				Dim where As WhereParameter = New WhereParameter(ColumnNames.Descricao_CotG, Parameters.Descricao_CotG, WhereParameter.Operand.eEQUAL)
+				Dim where As WhereParameter = New WhereParameter(ColumnNames.Descricao_CotG, Parameters.Descricao_CotG, WhereParameter.Operand.Equal)
 				Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
 				Return where
 			End Get
@@ -43,7 +43,7 @@ Public MustInherit Class _CotacaoGeral
 
  		Public ReadOnly Property UsrCad_CotG() As WhereParameter
 			Get
-				Dim where As WhereParameter = New WhereParameter(ColumnNames.UsrCad_CotG, Parameters.UsrCad_CotG, WhereParameter.Operand.eEQUAL)
+				Dim where As WhereParameter = New WhereParameter(ColumnNames.UsrCad_CotG, Parameters.UsrCad_CotG, WhereParameter.Operand.Equal)
 				Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
 				Return where
 			End Get
@@ -51,7 +51,7 @@ Public MustInherit Class _CotacaoGeral
 
  		Public ReadOnly Property DataCad_CotG() As WhereParameter
 			Get
-				Dim where As WhereParameter = New WhereParameter(ColumnNames.DataCad_CotG, Parameters.DataCad_CotG, WhereParameter.Operand.eEQUAL)
+				Dim where As WhereParameter = New WhereParameter(ColumnNames.DataCad_CotG, Parameters.DataCad_CotG, WhereParameter.Operand.Equal)
 				Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
 				Return where
 			End Get
@@ -59,7 +59,7 @@ Public MustInherit Class _CotacaoGeral
 
  		Public ReadOnly Property CasaDecQtde_CotG() As WhereParameter
 			Get
-				Dim where As WhereParameter = New WhereParameter(ColumnNames.CasaDecQtde_CotG, Parameters.CasaDecQtde_CotG, WhereParameter.Operand.eEQUAL)
+				Dim where As WhereParameter = New WhereParameter(ColumnNames.CasaDecQtde_CotG, Parameters.CasaDecQtde_CotG, WhereParameter.Operand.Equal)
 				Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
 				Return where
 			End Get
@@ -67,7 +67,7 @@ Public MustInherit Class _CotacaoGeral
 
  		Public ReadOnly Property CasaDecPreco_CotG() As WhereParameter
 			Get
-				Dim where As WhereParameter = New WhereParameter(ColumnNames.CasaDecPreco_CotG, Parameters.CasaDecPreco_CotG, WhereParameter.Operand.eEQUAL)
+				Dim where As WhereParameter = New WhereParameter(ColumnNames.CasaDecPreco_CotG, Parameters.CasaDecPreco_CotG, WhereParameter.Operand.Equal)
 				Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
 				Return where
 			End Get
@@ -910,7 +910,7 @@ Public MustInherit Class _CotacaoGeral
 				If _clause.JoinConditions.ContainsKey("Num_CotG") Then
 					cond = _clause.JoinConditions("Num_CotG")
 				else
-					cond = New JoinCondition("Num_CotG", Parameters.Num_CotG,"", Talledex.UAU.DAL.WhereParameter.Operand.eEQUAL, False, Nothing, "CotacaoGeral")	
+					cond = New JoinCondition("Num_CotG", Parameters.Num_CotG,"", Talledex.UAU.DAL.WhereParameter.Operand.Equal, False, Nothing, "CotacaoGeral")	
 					_clause.AddJoinCondition(cond)
 				End If
 				Return cond
@@ -923,7 +923,7 @@ Public MustInherit Class _CotacaoGeral
 				If _clause.JoinConditions.ContainsKey("Descricao_CotG") Then
 					cond = _clause.JoinConditions("Descricao_CotG")
 				else
-					cond = New JoinCondition("Descricao_CotG", Parameters.Descricao_CotG,"", Talledex.UAU.DAL.WhereParameter.Operand.eEQUAL, False, Nothing, "CotacaoGeral")	
+					cond = New JoinCondition("Descricao_CotG", Parameters.Descricao_CotG,"", Talledex.UAU.DAL.WhereParameter.Operand.Equal, False, Nothing, "CotacaoGeral")	
 					_clause.AddJoinCondition(cond)
 				End If
 				Return cond
@@ -936,7 +936,7 @@ Public MustInherit Class _CotacaoGeral
 				If _clause.JoinConditions.ContainsKey("UsrCad_CotG") Then
 					cond = _clause.JoinConditions("UsrCad_CotG")
 				else
-					cond = New JoinCondition("UsrCad_CotG", Parameters.UsrCad_CotG,"", Talledex.UAU.DAL.WhereParameter.Operand.eEQUAL, False, Nothing, "CotacaoGeral")	
+					cond = New JoinCondition("UsrCad_CotG", Parameters.UsrCad_CotG,"", Talledex.UAU.DAL.WhereParameter.Operand.Equal, False, Nothing, "CotacaoGeral")	
 					_clause.AddJoinCondition(cond)
 				End If
 				Return cond
@@ -949,7 +949,7 @@ Public MustInherit Class _CotacaoGeral
 				If _clause.JoinConditions.ContainsKey("DataCad_CotG") Then
 					cond = _clause.JoinConditions("DataCad_CotG")
 				else
-					cond = New JoinCondition("DataCad_CotG", Parameters.DataCad_CotG,"", Talledex.UAU.DAL.WhereParameter.Operand.eEQUAL, False, Nothing, "CotacaoGeral")	
+					cond = New JoinCondition("DataCad_CotG", Parameters.DataCad_CotG,"", Talledex.UAU.DAL.WhereParameter.Operand.Equal, False, Nothing, "CotacaoGeral")	
 					_clause.AddJoinCondition(cond)
 				End If
 				Return cond
@@ -962,7 +962,7 @@ Public MustInherit Class _CotacaoGeral
 				If _clause.JoinConditions.ContainsKey("CasaDecQtde_CotG") Then
 					cond = _clause.JoinConditions("CasaDecQtde_CotG")
 				else
-					cond = New JoinCondition("CasaDecQtde_CotG", Parameters.CasaDecQtde_CotG,"", Talledex.UAU.DAL.WhereParameter.Operand.eEQUAL, False, Nothing, "CotacaoGeral")	
+					cond = New JoinCondition("CasaDecQtde_CotG", Parameters.CasaDecQtde_CotG,"", Talledex.UAU.DAL.WhereParameter.Operand.Equal, False, Nothing, "CotacaoGeral")	
 					_clause.AddJoinCondition(cond)
 				End If
 				Return cond
@@ -975,7 +975,7 @@ Public MustInherit Class _CotacaoGeral
 				If _clause.JoinConditions.ContainsKey("CasaDecPreco_CotG") Then
 					cond = _clause.JoinConditions("CasaDecPreco_CotG")
 				else
-					cond = New JoinCondition("CasaDecPreco_CotG", Parameters.CasaDecPreco_CotG,"", Talledex.UAU.DAL.WhereParameter.Operand.eEQUAL, False, Nothing, "CotacaoGeral")	
+					cond = New JoinCondition("CasaDecPreco_CotG", Parameters.CasaDecPreco_CotG,"", Talledex.UAU.DAL.WhereParameter.Operand.Equal, False, Nothing, "CotacaoGeral")	
 					_clause.AddJoinCondition(cond)
 				End If
 				Return cond
@@ -1021,7 +1021,7 @@ Public MustInherit Class _CotacaoGeral
 		If _joinparameter.JoinConditions.ContainsKey(whereColumnName) Then
 			retJoinCondition = _joinparameter.JoinConditions(whereColumnName)
 		Else
-			retJoinCondition = New JoinCondition(whereColumnName, ColumnParameter,"", Talledex.UAU.DAL.WhereParameter.Operand.eEQUAL, False, Nothing, Nothing)
+			retJoinCondition = New JoinCondition(whereColumnName, ColumnParameter,"", Talledex.UAU.DAL.WhereParameter.Operand.Equal, False, Nothing, Nothing)
 			_joinparameter.AddJoinCondition(retJoinCondition)
 		End If
 		Return retJoinCondition

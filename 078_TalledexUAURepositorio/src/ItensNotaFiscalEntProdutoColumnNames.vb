@@ -2,7 +2,6 @@ Partial Public MustInherit Class _ItensNotaFiscalEntProduto
 	Inherits Talledex.UAU.DAL.SqlClientEntity
     
 #Region "ItensNotaFiscalEntProdutoColumnNames Inner Class"
-	<System.Runtime.InteropServices.ClassInterface(System.Runtime.InteropServices.ClassInterfaceType.None)> _
 	<ComClass()> _
 	Partial Public Class ItensNotaFiscalEntProdutoColumnNames
     

@@ -96,7 +96,7 @@ Public Class LotacaoTributaria
 			Me.Where.WhereClauseReset()
 			Me.Where.EmpObr_LotTrib.Value = codEmpresa
 			' Matches only the company-wide row, whose work code is null.
-			Me.Where.CodObr_LotTrib.Operator = DAL.WhereParameter.Operand.IS_Null
+			Me.Where.CodObr_LotTrib.Operator = DAL.WhereParameter.Operand.IsNull
 
 			Me.Query.Load()
 
@@ -120,7 +120,7 @@ Public Class LotacaoTributaria
 			If codObra <> "" Then
 				Me.Where.CodObr_LotTrib.Value = codObra
 			Else
-				Me.Where.CodObr_LotTrib.Operator = DAL.WhereParameter.Operand.IS_Null
+				Me.Where.CodObr_LotTrib.Operator = DAL.WhereParameter.Operand.IsNull
 			End If
 
 			Me.Query.Load()
@@ -145,7 +145,7 @@ Public Class LotacaoTributaria
 			If codObra <> "" Then
 				Me.Where.CodObr_LotTrib.Value = codObra
 			Else
-				Me.Where.CodObr_LotTrib.Operator = DAL.WhereParameter.Operand.IS_Null
+				Me.Where.CodObr_LotTrib.Operator = DAL.WhereParameter.Operand.IsNull
 			End If
 
 			Me.Query.Load()

@@ -1086,7 +1086,6 @@ Public MustInherit Class _OcorrenciaVinculo
     ''' values must match the constants in ColumnNames, and the two are not linked.
     ''' </summary>
     <Microsoft.VisualBasic.ComClass()> _
-    <ClassInterface(ClassInterfaceType.None)> _
     Public Class OcorrenciaVinculoColumnNames
 
         Public ReadOnly Property Num_ocv() As String

@@ -10,7 +10,7 @@ Public Class ProcessoESocial
     Implements IListable
 
 #Region "Properties"
-    Public ReadOnly Property QuantidadeRegistros As Integer Implements DAL.IListable.QuantidadeRegistros
+    Public ReadOnly Property QuantidadeRegistros As Integer Implements IListable.QuantidadeRegistros
         Get
             Return Me.RowCount
         End Get
@@ -20,7 +20,7 @@ Public Class ProcessoESocial
     ''' Private, so Registros can only be reached through an IListable reference, not on the
     ''' class or its COM interface.
     ''' </summary>
-    Private ReadOnly Property IListable_Registros As DAL.UAUrecordset Implements DAL.IListable.Registros
+    Private ReadOnly Property IListable_Registros As DAL.UAUrecordset Implements IListable.Registros
         Get
             Return Me.DefaultView
         End Get
@@ -32,7 +32,7 @@ Public Class ProcessoESocial
     ''' Same load as loadDefaultView, reached through IListable; the query text is passed
     ''' unchanged.
     ''' </summary>
-    Public Sub CarregarConsulta(ByVal query As String) Implements DAL.IListable.CarregarConsulta
+    Public Sub CarregarConsulta(ByVal query As String) Implements IListable.CarregarConsulta
         Me.LoadFromSql(query)
     End Sub
 #End Region

@@ -11,7 +11,7 @@ Public Class ProcessoSuspensao
 
 #Region "Properties"
 
-    Public ReadOnly Property QuantidadeRegistros As Integer Implements DAL.IListable.QuantidadeRegistros
+    Public ReadOnly Property QuantidadeRegistros As Integer Implements IListable.QuantidadeRegistros
         Get
             Return Me.RowCount
         End Get
@@ -20,7 +20,7 @@ Public Class ProcessoSuspensao
     ''' <summary>
     ''' Private, so Registros can only be reached through an IListable reference.
     ''' </summary>
-    Private ReadOnly Property IListable_Registros As DAL.UAUrecordset Implements DAL.IListable.Registros
+    Private ReadOnly Property IListable_Registros As DAL.UAUrecordset Implements IListable.Registros
         Get
             Return Me.DefaultView
         End Get
@@ -34,7 +34,7 @@ Public Class ProcessoSuspensao
     ''' IListable entry point; the query text goes unchanged to LoadFromSql, with no filters
     ''' added.
     ''' </summary>
-    Public Sub CarregarConsulta(ByVal query As String) Implements DAL.IListable.CarregarConsulta
+    Public Sub CarregarConsulta(ByVal query As String) Implements IListable.CarregarConsulta
         Me.LoadFromSql(query)
     End Sub
 

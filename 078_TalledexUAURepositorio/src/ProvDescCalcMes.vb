@@ -10,7 +10,7 @@ Public Class ProvDescCalcMes
     Implements IListable
 
 #Region "Properties"
-    Public ReadOnly Property QuantidadeRegistros As Integer Implements DAL.IListable.QuantidadeRegistros
+    Public ReadOnly Property QuantidadeRegistros As Integer Implements IListable.QuantidadeRegistros
         Get
             Return Me.RowCount
         End Get
@@ -19,7 +19,7 @@ Public Class ProvDescCalcMes
     ''' <summary>
     ''' Private, so Registros can only be reached through an IListable reference.
     ''' </summary>
-    Private ReadOnly Property IListable_Registros As DAL.UAUrecordset Implements DAL.IListable.Registros
+    Private ReadOnly Property IListable_Registros As DAL.UAUrecordset Implements IListable.Registros
         Get
             Return Me.DefaultView
         End Get
@@ -31,7 +31,7 @@ Public Class ProvDescCalcMes
     ''' IListable entry point; unlike loadDefaultView it has no Try block, but both pass the
     ''' text unchanged.
     ''' </summary>
-    Public Sub CarregarConsulta(ByVal query As String) Implements DAL.IListable.CarregarConsulta
+    Public Sub CarregarConsulta(ByVal query As String) Implements IListable.CarregarConsulta
         Me.LoadFromSql(query)
     End Sub
 #End Region

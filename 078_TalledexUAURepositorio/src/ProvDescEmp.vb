@@ -9,7 +9,7 @@ Public Class ProvDescEmp
     Implements IListable
 
 #Region "Properties"
-    Public ReadOnly Property QuantidadeRegistros As Integer Implements DAL.IListable.QuantidadeRegistros
+    Public ReadOnly Property QuantidadeRegistros As Integer Implements IListable.QuantidadeRegistros
         Get
             Return Me.RowCount
         End Get
@@ -18,7 +18,7 @@ Public Class ProvDescEmp
     ''' <summary>
     ''' Private, so Registros can only be reached through an IListable reference.
     ''' </summary>
-    Private ReadOnly Property IListable_Registros As DAL.UAUrecordset Implements DAL.IListable.Registros
+    Private ReadOnly Property IListable_Registros As DAL.UAUrecordset Implements IListable.Registros
         Get
             Return Me.DefaultView
         End Get
@@ -29,7 +29,7 @@ Public Class ProvDescEmp
     ''' <summary>
     ''' IListable entry point; the query text goes unchanged to LoadFromSql.
     ''' </summary>
-    Public Sub CarregarConsulta(ByVal query As String) Implements DAL.IListable.CarregarConsulta
+    Public Sub CarregarConsulta(ByVal query As String) Implements IListable.CarregarConsulta
         Me.LoadFromSql(query)
     End Sub
 #End Region

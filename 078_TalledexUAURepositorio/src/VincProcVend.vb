@@ -28,7 +28,7 @@ Public Class VincProcVend
     ''' Private, but reachable through IListable.Registros. It returns DefaultView, the rows loaded
     ''' last.
     ''' </summary>
-    Private ReadOnly Property Registros() As Talledex.UAU.DAL.UAUrecordset Implements Talledex.UAU.DAL.IListable.Registros
+    Private ReadOnly Property Registros() As Talledex.UAU.DAL.UAUrecordset Implements IListable.Registros
         Get
             Return Me.DefaultView
         End Get

@@ -42,7 +42,7 @@ Public Class VinculoEstoqueSIMob
         Return retorno
     End Function
 
-    Private ReadOnly Property Registros() As Talledex.UAU.DAL.UAUrecordset Implements Talledex.UAU.DAL.IListable.Registros
+    Private ReadOnly Property Registros() As Talledex.UAU.DAL.UAUrecordset Implements IListable.Registros
         Get
             Return Me.DefaultView
         End Get

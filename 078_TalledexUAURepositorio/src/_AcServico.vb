@@ -2061,7 +2061,6 @@ Public MustInherit Class _AcServico
 	''' This is the only column-name class exposed to COM. The nested helper classes are marked
 	''' ComVisible(False), so COM clients read column names through this class.
 	''' </summary>
-	<System.Runtime.InteropServices.ClassInterface(System.Runtime.InteropServices.ClassInterfaceType.None)> _
 	<ComClass()> _
 	Public class AcServicoColumnNames	        
 

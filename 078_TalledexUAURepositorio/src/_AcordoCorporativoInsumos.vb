@@ -1139,7 +1139,6 @@ Public MustInherit Class _AcordoCorporativoInsumos
     ''' Re-exposes each column-name constant as a read-only property. COM clients see properties of
     ''' a ComClass but not Const fields, so this class is the COM-facing route to the names.
     ''' </summary>
-    <ClassInterface(ClassInterfaceType.None)> _
     <ComClass()> _
     Public Class AcordoCorporativoInsumosColumnNames
 

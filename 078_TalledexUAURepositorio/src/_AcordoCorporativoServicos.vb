@@ -650,7 +650,6 @@ Public MustInherit Class _AcordoCorporativoServicos
 
     #Region "ColumnNames"
 
-    <System.Runtime.InteropServices.ClassInterface(System.Runtime.InteropServices.ClassInterfaceType.None)> _
     <ComClass()> _
     Public Class  AcordoCorporativoServicosColumnNames
 		

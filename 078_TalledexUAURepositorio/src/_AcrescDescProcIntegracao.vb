@@ -825,7 +825,6 @@ Public MustInherit Class _AcrescDescProcIntegracao
     ''' These are the same names as in ColumnNames, exposed as properties so COM clients can read
     ''' them.
     ''' </summary>
-    <System.Runtime.InteropServices.ClassInterface(System.Runtime.InteropServices.ClassInterfaceType.None)>
     <Microsoft.VisualBasic.ComClass()>
     Public Class AcrescDescProcIntegracaoColumnNames
 

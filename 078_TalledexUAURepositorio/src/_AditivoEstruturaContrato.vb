@@ -1345,7 +1345,6 @@ Public MustInherit Class _AditivoEstruturaContrato
 	''' read the column names through these properties instead of the constants.
 	''' </summary>
 	<Microsoft.VisualBasic.ComClass()> _
-	<System.Runtime.InteropServices.ClassInterface(System.Runtime.InteropServices.ClassInterfaceType.None)> _
 	Public Class AditivoEstruturaContratoColumnNames
 
 		Public ReadOnly Property Empresa_AdEst() As String

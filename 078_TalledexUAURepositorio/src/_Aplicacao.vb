@@ -66,7 +66,7 @@ Public MustInherit Class _Aplicacao
 			''' </summary>
 			Public ReadOnly Property Empresa_apl() As WhereParameter
 				Get
-					Dim where As WhereParameter = New WhereParameter(ColumnNames.Empresa_apl, Parameters.Empresa_apl, WhereParameter.Operand.And_)
+					Dim where As WhereParameter = New WhereParameter(ColumnNames.Empresa_apl, Parameters.Empresa_apl, WhereParameter.Operand.Equal)
 					Me._clause._entity.Query.AddWhereParemeter(_clause._entity.QuerySource, where)
 					Return where
 				End Get
@@ -74,7 +74,7 @@ Public MustInherit Class _Aplicacao
 
 			Public ReadOnly Property Banco_apl() As WhereParameter
 				Get
-					Dim where As WhereParameter = New WhereParameter(ColumnNames.Banco_apl, Parameters.Banco_apl, WhereParameter.Operand.And_)
+					Dim where As WhereParameter = New WhereParameter(ColumnNames.Banco_apl, Parameters.Banco_apl, WhereParameter.Operand.Equal)
 					Me._clause._entity.Query.AddWhereParemeter(_clause._entity.QuerySource, where)
 					Return where
 				End Get
@@ -82,7 +82,7 @@ Public MustInherit Class _Aplicacao
 
 			Public ReadOnly Property Conta_apl() As WhereParameter
 				Get
-					Dim where As WhereParameter = New WhereParameter(ColumnNames.Conta_apl, Parameters.Conta_apl, WhereParameter.Operand.And_)
+					Dim where As WhereParameter = New WhereParameter(ColumnNames.Conta_apl, Parameters.Conta_apl, WhereParameter.Operand.Equal)
 					Me._clause._entity.Query.AddWhereParemeter(_clause._entity.QuerySource, where)
 					Return where
 				End Get
@@ -90,7 +90,7 @@ Public MustInherit Class _Aplicacao
 
 			Public ReadOnly Property NumAplic_apl() As WhereParameter
 				Get
-					Dim where As WhereParameter = New WhereParameter(ColumnNames.NumAplic_apl, Parameters.NumAplic_apl, WhereParameter.Operand.And_)
+					Dim where As WhereParameter = New WhereParameter(ColumnNames.NumAplic_apl, Parameters.NumAplic_apl, WhereParameter.Operand.Equal)
 					Me._clause._entity.Query.AddWhereParemeter(_clause._entity.QuerySource, where)
 					Return where
 				End Get
@@ -98,7 +98,7 @@ Public MustInherit Class _Aplicacao
 
 			Public ReadOnly Property Obs_apl() As WhereParameter
 				Get
-					Dim where As WhereParameter = New WhereParameter(ColumnNames.Obs_apl, Parameters.Obs_apl, WhereParameter.Operand.And_)
+					Dim where As WhereParameter = New WhereParameter(ColumnNames.Obs_apl, Parameters.Obs_apl, WhereParameter.Operand.Equal)
 					Me._clause._entity.Query.AddWhereParemeter(_clause._entity.QuerySource, where)
 					Return where
 				End Get
@@ -106,7 +106,7 @@ Public MustInherit Class _Aplicacao
 
 			Public ReadOnly Property DataCad_apl() As WhereParameter
 				Get
-					Dim where As WhereParameter = New WhereParameter(ColumnNames.DataCad_apl, Parameters.DataCad_apl, WhereParameter.Operand.And_)
+					Dim where As WhereParameter = New WhereParameter(ColumnNames.DataCad_apl, Parameters.DataCad_apl, WhereParameter.Operand.Equal)
 					Me._clause._entity.Query.AddWhereParemeter(_clause._entity.QuerySource, where)
 					Return where
 				End Get
@@ -114,7 +114,7 @@ Public MustInherit Class _Aplicacao
 
 			Public ReadOnly Property UsrCad_apl() As WhereParameter
 				Get
-					Dim where As WhereParameter = New WhereParameter(ColumnNames.UsrCad_apl, Parameters.UsrCad_apl, WhereParameter.Operand.And_)
+					Dim where As WhereParameter = New WhereParameter(ColumnNames.UsrCad_apl, Parameters.UsrCad_apl, WhereParameter.Operand.Equal)
 					Me._clause._entity.Query.AddWhereParemeter(_clause._entity.QuerySource, where)
 					Return where
 				End Get
@@ -122,7 +122,7 @@ Public MustInherit Class _Aplicacao
 
 			Public ReadOnly Property DataVenc_apl() As WhereParameter
 				Get
-					Dim where As WhereParameter = New WhereParameter(ColumnNames.DataVenc_apl, Parameters.DataVenc_apl, WhereParameter.Operand.And_)
+					Dim where As WhereParameter = New WhereParameter(ColumnNames.DataVenc_apl, Parameters.DataVenc_apl, WhereParameter.Operand.Equal)
 					Me._clause._entity.Query.AddWhereParemeter(_clause._entity.QuerySource, where)
 					Return where
 				End Get
@@ -130,7 +130,7 @@ Public MustInherit Class _Aplicacao
 
 			Public ReadOnly Property DataVencFatal_apl() As WhereParameter
 				Get
-					Dim where As WhereParameter = New WhereParameter(ColumnNames.DataVencFatal_apl, Parameters.DataVencFatal_apl, WhereParameter.Operand.And_)
+					Dim where As WhereParameter = New WhereParameter(ColumnNames.DataVencFatal_apl, Parameters.DataVencFatal_apl, WhereParameter.Operand.Equal)
 					Me._clause._entity.Query.AddWhereParemeter(_clause._entity.QuerySource, where)
 					Return where
 				End Get
@@ -138,7 +138,7 @@ Public MustInherit Class _Aplicacao
 
 			Public ReadOnly Property CodCategAplic_apl() As WhereParameter
 				Get
-					Dim where As WhereParameter = New WhereParameter(ColumnNames.CodCategAplic_apl, Parameters.CodCategAplic_apl, WhereParameter.Operand.And_)
+					Dim where As WhereParameter = New WhereParameter(ColumnNames.CodCategAplic_apl, Parameters.CodCategAplic_apl, WhereParameter.Operand.Equal)
 					Me._clause._entity.Query.AddWhereParemeter(_clause._entity.QuerySource, where)
 					Return where
 				End Get
@@ -146,7 +146,7 @@ Public MustInherit Class _Aplicacao
 
 			Public ReadOnly Property CodTipoApl_apl() As WhereParameter
 				Get
-					Dim where As WhereParameter = New WhereParameter(ColumnNames.CodTipoApl_apl, Parameters.CodTipoApl_apl, WhereParameter.Operand.And_)
+					Dim where As WhereParameter = New WhereParameter(ColumnNames.CodTipoApl_apl, Parameters.CodTipoApl_apl, WhereParameter.Operand.Equal)
 					Me._clause._entity.Query.AddWhereParemeter(_clause._entity.QuerySource, where)
 					Return where
 				End Get
@@ -154,7 +154,7 @@ Public MustInherit Class _Aplicacao
 
 			Public ReadOnly Property Obra_apl() As WhereParameter
 				Get
-					Dim where As WhereParameter = New WhereParameter(ColumnNames.Obra_apl, Parameters.Obra_apl, WhereParameter.Operand.And_)
+					Dim where As WhereParameter = New WhereParameter(ColumnNames.Obra_apl, Parameters.Obra_apl, WhereParameter.Operand.Equal)
 					Me._clause._entity.Query.AddWhereParemeter(_clause._entity.QuerySource, where)
 					Return where
 				End Get
@@ -162,7 +162,7 @@ Public MustInherit Class _Aplicacao
 
 			Public ReadOnly Property Status_apl() As WhereParameter
 				Get
-					Dim where As WhereParameter = New WhereParameter(ColumnNames.Status_apl, Parameters.Status_apl, WhereParameter.Operand.And_)
+					Dim where As WhereParameter = New WhereParameter(ColumnNames.Status_apl, Parameters.Status_apl, WhereParameter.Operand.Equal)
 					Me._clause._entity.Query.AddWhereParemeter(_clause._entity.QuerySource, where)
 					Return where
 				End Get
@@ -170,7 +170,7 @@ Public MustInherit Class _Aplicacao
 
 			Public ReadOnly Property Agencia_apl() As WhereParameter
 				Get
-					Dim where As WhereParameter = New WhereParameter(ColumnNames.Agencia_apl, Parameters.Agencia_apl, WhereParameter.Operand.And_)
+					Dim where As WhereParameter = New WhereParameter(ColumnNames.Agencia_apl, Parameters.Agencia_apl, WhereParameter.Operand.Equal)
 					Me._clause._entity.Query.AddWhereParemeter(_clause._entity.QuerySource, where)
 					Return where
 				End Get
@@ -1801,7 +1801,7 @@ End Sub
 					Return Me._clause.JoinConditions.Item(ColumnNames.Empresa_apl)
 				End If
         
-				Dim where As JoinCondition = New JoinCondition(ColumnNames.Empresa_apl, Parameters.Empresa_apl, "", WhereParameter.Operand.And_, false, nothing, "Aplicacao")
+				Dim where As JoinCondition = New JoinCondition(ColumnNames.Empresa_apl, Parameters.Empresa_apl, "", WhereParameter.Operand.Equal, false, nothing, "Aplicacao")
 				Me._clause.AddJoinCondition(where)
 				Return where
 			End Get
@@ -1813,7 +1813,7 @@ End Sub
 					Return Me._clause.JoinConditions.Item(ColumnNames.Banco_apl)
 				End If
         
-				Dim where As JoinCondition = New JoinCondition(ColumnNames.Banco_apl, Parameters.Banco_apl, "", WhereParameter.Operand.And_, false, nothing, "Aplicacao")
+				Dim where As JoinCondition = New JoinCondition(ColumnNames.Banco_apl, Parameters.Banco_apl, "", WhereParameter.Operand.Equal, false, nothing, "Aplicacao")
 				Me._clause.AddJoinCondition(where)
 				Return where
 			End Get
@@ -1825,7 +1825,7 @@ End Sub
 					Return Me._clause.JoinConditions.Item(ColumnNames.Conta_apl)
 				End If
         
-				Dim where As JoinCondition = New JoinCondition(ColumnNames.Conta_apl, Parameters.Conta_apl, "", WhereParameter.Operand.And_, false, nothing, "Aplicacao")
+				Dim where As JoinCondition = New JoinCondition(ColumnNames.Conta_apl, Parameters.Conta_apl, "", WhereParameter.Operand.Equal, false, nothing, "Aplicacao")
 				Me._clause.AddJoinCondition(where)
 				Return where
 			End Get
@@ -1837,7 +1837,7 @@ End Sub
 					Return Me._clause.JoinConditions.Item(ColumnNames.NumAplic_apl)
 				End If
         
-				Dim where As JoinCondition = New JoinCondition(ColumnNames.NumAplic_apl, Parameters.NumAplic_apl, "", WhereParameter.Operand.And_, false, nothing, "Aplicacao")
+				Dim where As JoinCondition = New JoinCondition(ColumnNames.NumAplic_apl, Parameters.NumAplic_apl, "", WhereParameter.Operand.Equal, false, nothing, "Aplicacao")
 				Me._clause.AddJoinCondition(where)
 				Return where
 			End Get
@@ -1849,7 +1849,7 @@ End Sub
 					Return Me._clause.JoinConditions.Item(ColumnNames.Obs_apl)
 				End If
         
-				Dim where As JoinCondition = New JoinCondition(ColumnNames.Obs_apl, Parameters.Obs_apl, "", WhereParameter.Operand.And_, false, nothing, "Aplicacao")
+				Dim where As JoinCondition = New JoinCondition(ColumnNames.Obs_apl, Parameters.Obs_apl, "", WhereParameter.Operand.Equal, false, nothing, "Aplicacao")
 				Me._clause.AddJoinCondition(where)
 				Return where
 			End Get
@@ -1861,7 +1861,7 @@ End Sub
 					Return Me._clause.JoinConditions.Item(ColumnNames.DataCad_apl)
 				End If
         
-				Dim where As JoinCondition = New JoinCondition(ColumnNames.DataCad_apl, Parameters.DataCad_apl, "", WhereParameter.Operand.And_, false, nothing, "Aplicacao")
+				Dim where As JoinCondition = New JoinCondition(ColumnNames.DataCad_apl, Parameters.DataCad_apl, "", WhereParameter.Operand.Equal, false, nothing, "Aplicacao")
 				Me._clause.AddJoinCondition(where)
 				Return where
 			End Get
@@ -1873,7 +1873,7 @@ End Sub
 					Return Me._clause.JoinConditions.Item(ColumnNames.UsrCad_apl)
 				End If
         
-				Dim where As JoinCondition = New JoinCondition(ColumnNames.UsrCad_apl, Parameters.UsrCad_apl, "", WhereParameter.Operand.And_, false, nothing, "Aplicacao")
+				Dim where As JoinCondition = New JoinCondition(ColumnNames.UsrCad_apl, Parameters.UsrCad_apl, "", WhereParameter.Operand.Equal, false, nothing, "Aplicacao")
 				Me._clause.AddJoinCondition(where)
 				Return where
 			End Get
@@ -1885,7 +1885,7 @@ End Sub
 					Return Me._clause.JoinConditions.Item(ColumnNames.DataVenc_apl)
 				End If
         
-				Dim where As JoinCondition = New JoinCondition(ColumnNames.DataVenc_apl, Parameters.DataVenc_apl, "", WhereParameter.Operand.And_, false, nothing, "Aplicacao")
+				Dim where As JoinCondition = New JoinCondition(ColumnNames.DataVenc_apl, Parameters.DataVenc_apl, "", WhereParameter.Operand.Equal, false, nothing, "Aplicacao")
 				Me._clause.AddJoinCondition(where)
 				Return where
 			End Get
@@ -1897,7 +1897,7 @@ End Sub
 					Return Me._clause.JoinConditions.Item(ColumnNames.DataVencFatal_apl)
 				End If
         
-				Dim where As JoinCondition = New JoinCondition(ColumnNames.DataVencFatal_apl, Parameters.DataVencFatal_apl, "", WhereParameter.Operand.And_, false, nothing, "Aplicacao")
+				Dim where As JoinCondition = New JoinCondition(ColumnNames.DataVencFatal_apl, Parameters.DataVencFatal_apl, "", WhereParameter.Operand.Equal, false, nothing, "Aplicacao")
 				Me._clause.AddJoinCondition(where)
 				Return where
 			End Get
@@ -1909,7 +1909,7 @@ End Sub
 					Return Me._clause.JoinConditions.Item(ColumnNames.CodCategAplic_apl)
 				End If
         
-				Dim where As JoinCondition = New JoinCondition(ColumnNames.CodCategAplic_apl, Parameters.CodCategAplic_apl, "", WhereParameter.Operand.And_, false, nothing, "Aplicacao")
+				Dim where As JoinCondition = New JoinCondition(ColumnNames.CodCategAplic_apl, Parameters.CodCategAplic_apl, "", WhereParameter.Operand.Equal, false, nothing, "Aplicacao")
 				Me._clause.AddJoinCondition(where)
 				Return where
 			End Get
@@ -1921,7 +1921,7 @@ End Sub
 					Return Me._clause.JoinConditions.Item(ColumnNames.CodTipoApl_apl)
 				End If
         
-				Dim where As JoinCondition = New JoinCondition(ColumnNames.CodTipoApl_apl, Parameters.CodTipoApl_apl, "", WhereParameter.Operand.And_, false, nothing, "Aplicacao")
+				Dim where As JoinCondition = New JoinCondition(ColumnNames.CodTipoApl_apl, Parameters.CodTipoApl_apl, "", WhereParameter.Operand.Equal, false, nothing, "Aplicacao")
 				Me._clause.AddJoinCondition(where)
 				Return where
 			End Get
@@ -1933,7 +1933,7 @@ End Sub
 					Return Me._clause.JoinConditions.Item(ColumnNames.Obra_apl)
 				End If
         
-				Dim where As JoinCondition = New JoinCondition(ColumnNames.Obra_apl, Parameters.Obra_apl, "", WhereParameter.Operand.And_, false, nothing, "Aplicacao")
+				Dim where As JoinCondition = New JoinCondition(ColumnNames.Obra_apl, Parameters.Obra_apl, "", WhereParameter.Operand.Equal, false, nothing, "Aplicacao")
 				Me._clause.AddJoinCondition(where)
 				Return where
 			End Get
@@ -1945,7 +1945,7 @@ End Sub
 					Return Me._clause.JoinConditions.Item(ColumnNames.Status_apl)
 				End If
         
-				Dim where As JoinCondition = New JoinCondition(ColumnNames.Status_apl, Parameters.Status_apl, "", WhereParameter.Operand.And_, false, nothing, "Aplicacao")
+				Dim where As JoinCondition = New JoinCondition(ColumnNames.Status_apl, Parameters.Status_apl, "", WhereParameter.Operand.Equal, false, nothing, "Aplicacao")
 				Me._clause.AddJoinCondition(where)
 				Return where
 			End Get
@@ -1957,7 +1957,7 @@ End Sub
 					Return Me._clause.JoinConditions.Item(ColumnNames.Agencia_apl)
 				End If
         
-				Dim where As JoinCondition = New JoinCondition(ColumnNames.Agencia_apl, Parameters.Agencia_apl, "", WhereParameter.Operand.And_, false, nothing, "Aplicacao")
+				Dim where As JoinCondition = New JoinCondition(ColumnNames.Agencia_apl, Parameters.Agencia_apl, "", WhereParameter.Operand.Equal, false, nothing, "Aplicacao")
 				Me._clause.AddJoinCondition(where)
 				Return where
 			End Get

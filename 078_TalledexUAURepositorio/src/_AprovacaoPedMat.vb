@@ -1073,7 +1073,6 @@ Public MustInherit Class _AprovacaoPedMat
 	''' This class exposes the same column names to COM clients, which cannot see the ColumnNames
 	''' constants. The two lists must be kept identical.
 	''' </summary>
-	<ClassInterface(ClassInterfaceType.None)>
 	<Microsoft.VisualBasic.ComClass()>
 	Public Class AprovacaoPedMatColumnNames
 

@@ -658,7 +658,6 @@ Private _aggregateClause As AggregateClause = Nothing
 
        Private cf As AprovacaoValorLimitePlanejadoColumnNames
 
-       <System.Runtime.InteropServices.ClassInterface(System.Runtime.InteropServices.ClassInterfaceType.None)> _
        <Microsoft.VisualBasic.ComClass()> _
        Public Class AprovacaoValorLimitePlanejadoColumnNames
 

@@ -1745,7 +1745,7 @@ Public MustInherit Class _ApuracaoCPRB
             ''' </summary>
             Public ReadOnly Property [Num_ApCprb]() As WhereParameter
                 Get
-                    Dim where As WhereParameter = New WhereParameter(ColumnNames.Num_ApCprb, Parameters.Num_ApCprb, WhereParameter.Operand.EqualTo)
+                    Dim where As WhereParameter = New WhereParameter(ColumnNames.Num_ApCprb, Parameters.Num_ApCprb, WhereParameter.Operand.Equal)
                     ' Registered with QuerySource as the table, unlike aggregate parameters, which
                     ' are added without a table.
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
@@ -1755,7 +1755,7 @@ Public MustInherit Class _ApuracaoCPRB
 
             Public ReadOnly Property [CodEmp_ApCprb]() As WhereParameter
                 Get
-                    Dim where As WhereParameter = New WhereParameter(ColumnNames.CodEmp_ApCprb, Parameters.CodEmp_ApCprb, WhereParameter.Operand.EqualTo)
+                    Dim where As WhereParameter = New WhereParameter(ColumnNames.CodEmp_ApCprb, Parameters.CodEmp_ApCprb, WhereParameter.Operand.Equal)
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
                     Return where
                 End Get
@@ -1763,7 +1763,7 @@ Public MustInherit Class _ApuracaoCPRB
 
             Public ReadOnly Property [TipoApur_ApCprb]() As WhereParameter
                 Get
-                    Dim where As WhereParameter = New WhereParameter(ColumnNames.TipoApur_ApCprb, Parameters.TipoApur_ApCprb, WhereParameter.Operand.EqualTo)
+                    Dim where As WhereParameter = New WhereParameter(ColumnNames.TipoApur_ApCprb, Parameters.TipoApur_ApCprb, WhereParameter.Operand.Equal)
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
                     Return where
                 End Get
@@ -1771,7 +1771,7 @@ Public MustInherit Class _ApuracaoCPRB
 
             Public ReadOnly Property [MesApuracao_ApCprb]() As WhereParameter
                 Get
-                    Dim where As WhereParameter = New WhereParameter(ColumnNames.MesApuracao_ApCprb, Parameters.MesApuracao_ApCprb, WhereParameter.Operand.EqualTo)
+                    Dim where As WhereParameter = New WhereParameter(ColumnNames.MesApuracao_ApCprb, Parameters.MesApuracao_ApCprb, WhereParameter.Operand.Equal)
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
                     Return where
                 End Get
@@ -1779,7 +1779,7 @@ Public MustInherit Class _ApuracaoCPRB
 
             Public ReadOnly Property [RecBruta_ApCprb]() As WhereParameter
                 Get
-                    Dim where As WhereParameter = New WhereParameter(ColumnNames.RecBruta_ApCprb, Parameters.RecBruta_ApCprb, WhereParameter.Operand.EqualTo)
+                    Dim where As WhereParameter = New WhereParameter(ColumnNames.RecBruta_ApCprb, Parameters.RecBruta_ApCprb, WhereParameter.Operand.Equal)
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
                     Return where
                 End Get
@@ -1787,7 +1787,7 @@ Public MustInherit Class _ApuracaoCPRB
 
             Public ReadOnly Property [RecDesonerada_ApCprb]() As WhereParameter
                 Get
-                    Dim where As WhereParameter = New WhereParameter(ColumnNames.RecDesonerada_ApCprb, Parameters.RecDesonerada_ApCprb, WhereParameter.Operand.EqualTo)
+                    Dim where As WhereParameter = New WhereParameter(ColumnNames.RecDesonerada_ApCprb, Parameters.RecDesonerada_ApCprb, WhereParameter.Operand.Equal)
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
                     Return where
                 End Get
@@ -1795,7 +1795,7 @@ Public MustInherit Class _ApuracaoCPRB
 
             Public ReadOnly Property [RecNDesonerada_ApCprb]() As WhereParameter
                 Get
-                    Dim where As WhereParameter = New WhereParameter(ColumnNames.RecNDesonerada_ApCprb, Parameters.RecNDesonerada_ApCprb, WhereParameter.Operand.EqualTo)
+                    Dim where As WhereParameter = New WhereParameter(ColumnNames.RecNDesonerada_ApCprb, Parameters.RecNDesonerada_ApCprb, WhereParameter.Operand.Equal)
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
                     Return where
                 End Get
@@ -1803,7 +1803,7 @@ Public MustInherit Class _ApuracaoCPRB
 
             Public ReadOnly Property [Exclucao_ApCprb]() As WhereParameter
                 Get
-                    Dim where As WhereParameter = New WhereParameter(ColumnNames.Exclucao_ApCprb, Parameters.Exclucao_ApCprb, WhereParameter.Operand.EqualTo)
+                    Dim where As WhereParameter = New WhereParameter(ColumnNames.Exclucao_ApCprb, Parameters.Exclucao_ApCprb, WhereParameter.Operand.Equal)
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
                     Return where
                 End Get
@@ -1811,7 +1811,7 @@ Public MustInherit Class _ApuracaoCPRB
 
             Public ReadOnly Property [BaseCalculo_ApCprb]() As WhereParameter
                 Get
-                    Dim where As WhereParameter = New WhereParameter(ColumnNames.BaseCalculo_ApCprb, Parameters.BaseCalculo_ApCprb, WhereParameter.Operand.EqualTo)
+                    Dim where As WhereParameter = New WhereParameter(ColumnNames.BaseCalculo_ApCprb, Parameters.BaseCalculo_ApCprb, WhereParameter.Operand.Equal)
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
                     Return where
                 End Get
@@ -1819,7 +1819,7 @@ Public MustInherit Class _ApuracaoCPRB
 
             Public ReadOnly Property [ValorCPRB_ApCprb]() As WhereParameter
                 Get
-                    Dim where As WhereParameter = New WhereParameter(ColumnNames.ValorCPRB_ApCprb, Parameters.ValorCPRB_ApCprb, WhereParameter.Operand.EqualTo)
+                    Dim where As WhereParameter = New WhereParameter(ColumnNames.ValorCPRB_ApCprb, Parameters.ValorCPRB_ApCprb, WhereParameter.Operand.Equal)
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
                     Return where
                 End Get
@@ -1827,7 +1827,7 @@ Public MustInherit Class _ApuracaoCPRB
 
             Public ReadOnly Property [IndSubstPatr_ApCprb]() As WhereParameter
                 Get
-                    Dim where As WhereParameter = New WhereParameter(ColumnNames.IndSubstPatr_ApCprb, Parameters.IndSubstPatr_ApCprb, WhereParameter.Operand.EqualTo)
+                    Dim where As WhereParameter = New WhereParameter(ColumnNames.IndSubstPatr_ApCprb, Parameters.IndSubstPatr_ApCprb, WhereParameter.Operand.Equal)
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
                     Return where
                 End Get
@@ -1835,7 +1835,7 @@ Public MustInherit Class _ApuracaoCPRB
 
             Public ReadOnly Property [PerRedContrib_ApCprb]() As WhereParameter
                 Get
-                    Dim where As WhereParameter = New WhereParameter(ColumnNames.PerRedContrib_ApCprb, Parameters.PerRedContrib_ApCprb, WhereParameter.Operand.EqualTo)
+                    Dim where As WhereParameter = New WhereParameter(ColumnNames.PerRedContrib_ApCprb, Parameters.PerRedContrib_ApCprb, WhereParameter.Operand.Equal)
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
                     Return where
                 End Get
@@ -1843,7 +1843,7 @@ Public MustInherit Class _ApuracaoCPRB
 
             Public ReadOnly Property [FatorPeriodo_ApCprb]() As WhereParameter
                 Get
-                    Dim where As WhereParameter = New WhereParameter(ColumnNames.FatorPeriodo_ApCprb, Parameters.FatorPeriodo_ApCprb, WhereParameter.Operand.EqualTo)
+                    Dim where As WhereParameter = New WhereParameter(ColumnNames.FatorPeriodo_ApCprb, Parameters.FatorPeriodo_ApCprb, WhereParameter.Operand.Equal)
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
                     Return where
                 End Get
@@ -1851,7 +1851,7 @@ Public MustInherit Class _ApuracaoCPRB
 
             Public ReadOnly Property [DtCadastro_ApCprb]() As WhereParameter
                 Get
-                    Dim where As WhereParameter = New WhereParameter(ColumnNames.DtCadastro_ApCprb, Parameters.DtCadastro_ApCprb, WhereParameter.Operand.EqualTo)
+                    Dim where As WhereParameter = New WhereParameter(ColumnNames.DtCadastro_ApCprb, Parameters.DtCadastro_ApCprb, WhereParameter.Operand.Equal)
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
                     Return where
                 End Get
@@ -1859,7 +1859,7 @@ Public MustInherit Class _ApuracaoCPRB
 
             Public ReadOnly Property [UsrCad_ApCprb]() As WhereParameter
                 Get
-                    Dim where As WhereParameter = New WhereParameter(ColumnNames.UsrCad_ApCprb, Parameters.UsrCad_ApCprb, WhereParameter.Operand.EqualTo)
+                    Dim where As WhereParameter = New WhereParameter(ColumnNames.UsrCad_ApCprb, Parameters.UsrCad_ApCprb, WhereParameter.Operand.Equal)
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
                     Return where
                 End Get
@@ -1867,7 +1867,7 @@ Public MustInherit Class _ApuracaoCPRB
 
             Public ReadOnly Property [DtAlteracao_ApCprb]() As WhereParameter
                 Get
-                    Dim where As WhereParameter = New WhereParameter(ColumnNames.DtAlteracao_ApCprb, Parameters.DtAlteracao_ApCprb, WhereParameter.Operand.EqualTo)
+                    Dim where As WhereParameter = New WhereParameter(ColumnNames.DtAlteracao_ApCprb, Parameters.DtAlteracao_ApCprb, WhereParameter.Operand.Equal)
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
                     Return where
                 End Get
@@ -1875,7 +1875,7 @@ Public MustInherit Class _ApuracaoCPRB
 
             Public ReadOnly Property [UsrAlt_ApCprb]() As WhereParameter
                 Get
-                    Dim where As WhereParameter = New WhereParameter(ColumnNames.UsrAlt_ApCprb, Parameters.UsrAlt_ApCprb, WhereParameter.Operand.EqualTo)
+                    Dim where As WhereParameter = New WhereParameter(ColumnNames.UsrAlt_ApCprb, Parameters.UsrAlt_ApCprb, WhereParameter.Operand.Equal)
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
                     Return where
                 End Get
@@ -1883,7 +1883,7 @@ Public MustInherit Class _ApuracaoCPRB
 
             Public ReadOnly Property [Adicao_ApCprb]() As WhereParameter
                 Get
-                    Dim where As WhereParameter = New WhereParameter(ColumnNames.Adicao_ApCprb, Parameters.Adicao_ApCprb, WhereParameter.Operand.EqualTo)
+                    Dim where As WhereParameter = New WhereParameter(ColumnNames.Adicao_ApCprb, Parameters.Adicao_ApCprb, WhereParameter.Operand.Equal)
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
                     Return where
                 End Get
@@ -1891,7 +1891,7 @@ Public MustInherit Class _ApuracaoCPRB
 
             Public ReadOnly Property [PerRedContribAutomatico_ApCprb]() As WhereParameter
                 Get
-                    Dim where As WhereParameter = New WhereParameter(ColumnNames.PerRedContribAutomatico_ApCprb, Parameters.PerRedContribAutomatico_ApCprb, WhereParameter.Operand.EqualTo)
+                    Dim where As WhereParameter = New WhereParameter(ColumnNames.PerRedContribAutomatico_ApCprb, Parameters.PerRedContribAutomatico_ApCprb, WhereParameter.Operand.Equal)
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
                     Return where
                 End Get
@@ -2410,7 +2410,7 @@ Public MustInherit Class _ApuracaoCPRB
             If _joinparameter.JoinConditions.ContainsKey(Column) Then
                 condition = _joinparameter.JoinConditions(Column)
             Else
-                condition = New JoinCondition(Column, ColumnParameter, "", WhereParameter.Operand.EqualTo, False, Nothing, Nothing)
+                condition = New JoinCondition(Column, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
                 _joinparameter.AddJoinCondition(condition)
             End If
 
@@ -2657,7 +2657,7 @@ Public MustInherit Class _ApuracaoCPRB
                     If _clause.JoinConditions.ContainsKey(ColumnNames.Num_ApCprb) Then
                         Return _clause.JoinConditions(ColumnNames.Num_ApCprb)
                     Else
-                        Dim where As JoinCondition = New JoinCondition(ColumnNames.Num_ApCprb, Parameters.Num_ApCprb, "", WhereParameter.Operand.EqualTo, False, Nothing, "ApuracaoCPRB")
+                        Dim where As JoinCondition = New JoinCondition(ColumnNames.Num_ApCprb, Parameters.Num_ApCprb, "", WhereParameter.Operand.Equal, False, Nothing, "ApuracaoCPRB")
                         _clause.AddJoinCondition(where)
                         Return where
                     End If
@@ -2670,7 +2670,7 @@ Public MustInherit Class _ApuracaoCPRB
                     If _clause.JoinConditions.ContainsKey(ColumnNames.CodEmp_ApCprb) Then
                         Return _clause.JoinConditions(ColumnNames.CodEmp_ApCprb)
                     Else
-                        Dim where As JoinCondition = New JoinCondition(ColumnNames.CodEmp_ApCprb, Parameters.CodEmp_ApCprb, "", WhereParameter.Operand.EqualTo, False, Nothing, "ApuracaoCPRB")
+                        Dim where As JoinCondition = New JoinCondition(ColumnNames.CodEmp_ApCprb, Parameters.CodEmp_ApCprb, "", WhereParameter.Operand.Equal, False, Nothing, "ApuracaoCPRB")
                         _clause.AddJoinCondition(where)
                         Return where
                     End If
@@ -2683,7 +2683,7 @@ Public MustInherit Class _ApuracaoCPRB
                     If _clause.JoinConditions.ContainsKey(ColumnNames.TipoApur_ApCprb) Then
                         Return _clause.JoinConditions(ColumnNames.TipoApur_ApCprb)
                     Else
-                        Dim where As JoinCondition = New JoinCondition(ColumnNames.TipoApur_ApCprb, Parameters.TipoApur_ApCprb, "", WhereParameter.Operand.EqualTo, False, Nothing, "ApuracaoCPRB")
+                        Dim where As JoinCondition = New JoinCondition(ColumnNames.TipoApur_ApCprb, Parameters.TipoApur_ApCprb, "", WhereParameter.Operand.Equal, False, Nothing, "ApuracaoCPRB")
                         _clause.AddJoinCondition(where)
                         Return where
                     End If
@@ -2696,7 +2696,7 @@ Public MustInherit Class _ApuracaoCPRB
                     If _clause.JoinConditions.ContainsKey(ColumnNames.MesApuracao_ApCprb) Then
                         Return _clause.JoinConditions(ColumnNames.MesApuracao_ApCprb)
                     Else
-                        Dim where As JoinCondition = New JoinCondition(ColumnNames.MesApuracao_ApCprb, Parameters.MesApuracao_ApCprb, "", WhereParameter.Operand.EqualTo, False, Nothing, "ApuracaoCPRB")
+                        Dim where As JoinCondition = New JoinCondition(ColumnNames.MesApuracao_ApCprb, Parameters.MesApuracao_ApCprb, "", WhereParameter.Operand.Equal, False, Nothing, "ApuracaoCPRB")
                         _clause.AddJoinCondition(where)
                         Return where
                     End If
@@ -2709,7 +2709,7 @@ Public MustInherit Class _ApuracaoCPRB
                     If _clause.JoinConditions.ContainsKey(ColumnNames.RecBruta_ApCprb) Then
                         Return _clause.JoinConditions(ColumnNames.RecBruta_ApCprb)
                     Else
-                        Dim where As JoinCondition = New JoinCondition(ColumnNames.RecBruta_ApCprb, Parameters.RecBruta_ApCprb, "", WhereParameter.Operand.EqualTo, False, Nothing, "ApuracaoCPRB")
+                        Dim where As JoinCondition = New JoinCondition(ColumnNames.RecBruta_ApCprb, Parameters.RecBruta_ApCprb, "", WhereParameter.Operand.Equal, False, Nothing, "ApuracaoCPRB")
                         _clause.AddJoinCondition(where)
                         Return where
                     End If
@@ -2722,7 +2722,7 @@ Public MustInherit Class _ApuracaoCPRB
                     If _clause.JoinConditions.ContainsKey(ColumnNames.RecDesonerada_ApCprb) Then
                         Return _clause.JoinConditions(ColumnNames.RecDesonerada_ApCprb)
                     Else
-                        Dim where As JoinCondition = New JoinCondition(ColumnNames.RecDesonerada_ApCprb, Parameters.RecDesonerada_ApCprb, "", WhereParameter.Operand.EqualTo, False, Nothing, "ApuracaoCPRB")
+                        Dim where As JoinCondition = New JoinCondition(ColumnNames.RecDesonerada_ApCprb, Parameters.RecDesonerada_ApCprb, "", WhereParameter.Operand.Equal, False, Nothing, "ApuracaoCPRB")
                         _clause.AddJoinCondition(where)
                         Return where
                     End If
@@ -2735,7 +2735,7 @@ Public MustInherit Class _ApuracaoCPRB
                     If _clause.JoinConditions.ContainsKey(ColumnNames.RecNDesonerada_ApCprb) Then
                         Return _clause.JoinConditions(ColumnNames.RecNDesonerada_ApCprb)
                     Else
-                        Dim where As JoinCondition = New JoinCondition(ColumnNames.RecNDesonerada_ApCprb, Parameters.RecNDesonerada_ApCprb, "", WhereParameter.Operand.EqualTo, False, Nothing, "ApuracaoCPRB")
+                        Dim where As JoinCondition = New JoinCondition(ColumnNames.RecNDesonerada_ApCprb, Parameters.RecNDesonerada_ApCprb, "", WhereParameter.Operand.Equal, False, Nothing, "ApuracaoCPRB")
                         _clause.AddJoinCondition(where)
                         Return where
                     End If
@@ -2748,7 +2748,7 @@ Public MustInherit Class _ApuracaoCPRB
                     If _clause.JoinConditions.ContainsKey(ColumnNames.Exclucao_ApCprb) Then
                         Return _clause.JoinConditions(ColumnNames.Exclucao_ApCprb)
                     Else
-                        Dim where As JoinCondition = New JoinCondition(ColumnNames.Exclucao_ApCprb, Parameters.Exclucao_ApCprb, "", WhereParameter.Operand.EqualTo, False, Nothing, "ApuracaoCPRB")
+                        Dim where As JoinCondition = New JoinCondition(ColumnNames.Exclucao_ApCprb, Parameters.Exclucao_ApCprb, "", WhereParameter.Operand.Equal, False, Nothing, "ApuracaoCPRB")
                         _clause.AddJoinCondition(where)
                         Return where
                     End If
@@ -2761,7 +2761,7 @@ Public MustInherit Class _ApuracaoCPRB
                     If _clause.JoinConditions.ContainsKey(ColumnNames.BaseCalculo_ApCprb) Then
                         Return _clause.JoinConditions(ColumnNames.BaseCalculo_ApCprb)
                     Else
-                        Dim where As JoinCondition = New JoinCondition(ColumnNames.BaseCalculo_ApCprb, Parameters.BaseCalculo_ApCprb, "", WhereParameter.Operand.EqualTo, False, Nothing, "ApuracaoCPRB")
+                        Dim where As JoinCondition = New JoinCondition(ColumnNames.BaseCalculo_ApCprb, Parameters.BaseCalculo_ApCprb, "", WhereParameter.Operand.Equal, False, Nothing, "ApuracaoCPRB")
                         _clause.AddJoinCondition(where)
                         Return where
                     End If
@@ -2774,7 +2774,7 @@ Public MustInherit Class _ApuracaoCPRB
                     If _clause.JoinConditions.ContainsKey(ColumnNames.ValorCPRB_ApCprb) Then
                         Return _clause.JoinConditions(ColumnNames.ValorCPRB_ApCprb)
                     Else
-                        Dim where As JoinCondition = New JoinCondition(ColumnNames.ValorCPRB_ApCprb, Parameters.ValorCPRB_ApCprb, "", WhereParameter.Operand.EqualTo, False, Nothing, "ApuracaoCPRB")
+                        Dim where As JoinCondition = New JoinCondition(ColumnNames.ValorCPRB_ApCprb, Parameters.ValorCPRB_ApCprb, "", WhereParameter.Operand.Equal, False, Nothing, "ApuracaoCPRB")
                         _clause.AddJoinCondition(where)
                         Return where
                     End If
@@ -2787,7 +2787,7 @@ Public MustInherit Class _ApuracaoCPRB
                     If _clause.JoinConditions.ContainsKey(ColumnNames.IndSubstPatr_ApCprb) Then
                         Return _clause.JoinConditions(ColumnNames.IndSubstPatr_ApCprb)
                     Else
-                        Dim where As JoinCondition = New JoinCondition(ColumnNames.IndSubstPatr_ApCprb, Parameters.IndSubstPatr_ApCprb, "", WhereParameter.Operand.EqualTo, False, Nothing, "ApuracaoCPRB")
+                        Dim where As JoinCondition = New JoinCondition(ColumnNames.IndSubstPatr_ApCprb, Parameters.IndSubstPatr_ApCprb, "", WhereParameter.Operand.Equal, False, Nothing, "ApuracaoCPRB")
                         _clause.AddJoinCondition(where)
                         Return where
                     End If
@@ -2800,7 +2800,7 @@ Public MustInherit Class _ApuracaoCPRB
                     If _clause.JoinConditions.ContainsKey(ColumnNames.PerRedContrib_ApCprb) Then
                         Return _clause.JoinConditions(ColumnNames.PerRedContrib_ApCprb)
                     Else
-                        Dim where As JoinCondition = New JoinCondition(ColumnNames.PerRedContrib_ApCprb, Parameters.PerRedContrib_ApCprb, "", WhereParameter.Operand.EqualTo, False, Nothing, "ApuracaoCPRB")
+                        Dim where As JoinCondition = New JoinCondition(ColumnNames.PerRedContrib_ApCprb, Parameters.PerRedContrib_ApCprb, "", WhereParameter.Operand.Equal, False, Nothing, "ApuracaoCPRB")
                         _clause.AddJoinCondition(where)
                         Return where
                     End If
@@ -2813,7 +2813,7 @@ Public MustInherit Class _ApuracaoCPRB
                     If _clause.JoinConditions.ContainsKey(ColumnNames.FatorPeriodo_ApCprb) Then
                         Return _clause.JoinConditions(ColumnNames.FatorPeriodo_ApCprb)
                     Else
-                        Dim where As JoinCondition = New JoinCondition(ColumnNames.FatorPeriodo_ApCprb, Parameters.FatorPeriodo_ApCprb, "", WhereParameter.Operand.EqualTo, False, Nothing, "ApuracaoCPRB")
+                        Dim where As JoinCondition = New JoinCondition(ColumnNames.FatorPeriodo_ApCprb, Parameters.FatorPeriodo_ApCprb, "", WhereParameter.Operand.Equal, False, Nothing, "ApuracaoCPRB")
                         _clause.AddJoinCondition(where)
                         Return where
                     End If
@@ -2826,7 +2826,7 @@ Public MustInherit Class _ApuracaoCPRB
                     If _clause.JoinConditions.ContainsKey(ColumnNames.DtCadastro_ApCprb) Then
                         Return _clause.JoinConditions(ColumnNames.DtCadastro_ApCprb)
                     Else
-                        Dim where As JoinCondition = New JoinCondition(ColumnNames.DtCadastro_ApCprb, Parameters.DtCadastro_ApCprb, "", WhereParameter.Operand.EqualTo, False, Nothing, "ApuracaoCPRB")
+                        Dim where As JoinCondition = New JoinCondition(ColumnNames.DtCadastro_ApCprb, Parameters.DtCadastro_ApCprb, "", WhereParameter.Operand.Equal, False, Nothing, "ApuracaoCPRB")
                         _clause.AddJoinCondition(where)
                         Return where
                     End If
@@ -2839,7 +2839,7 @@ Public MustInherit Class _ApuracaoCPRB
                     If _clause.JoinConditions.ContainsKey(ColumnNames.UsrCad_ApCprb) Then
                         Return _clause.JoinConditions(ColumnNames.UsrCad_ApCprb)
                     Else
-                        Dim where As JoinCondition = New JoinCondition(ColumnNames.UsrCad_ApCprb, Parameters.UsrCad_ApCprb, "", WhereParameter.Operand.EqualTo, False, Nothing, "ApuracaoCPRB")
+                        Dim where As JoinCondition = New JoinCondition(ColumnNames.UsrCad_ApCprb, Parameters.UsrCad_ApCprb, "", WhereParameter.Operand.Equal, False, Nothing, "ApuracaoCPRB")
                         _clause.AddJoinCondition(where)
                         Return where
                     End If
@@ -2852,7 +2852,7 @@ Public MustInherit Class _ApuracaoCPRB
                     If _clause.JoinConditions.ContainsKey(ColumnNames.DtAlteracao_ApCprb) Then
                         Return _clause.JoinConditions(ColumnNames.DtAlteracao_ApCprb)
                     Else
-                        Dim where As JoinCondition = New JoinCondition(ColumnNames.DtAlteracao_ApCprb, Parameters.DtAlteracao_ApCprb, "", WhereParameter.Operand.EqualTo, False, Nothing, "ApuracaoCPRB")
+                        Dim where As JoinCondition = New JoinCondition(ColumnNames.DtAlteracao_ApCprb, Parameters.DtAlteracao_ApCprb, "", WhereParameter.Operand.Equal, False, Nothing, "ApuracaoCPRB")
                         _clause.AddJoinCondition(where)
                         Return where
                     End If
@@ -2865,7 +2865,7 @@ Public MustInherit Class _ApuracaoCPRB
                     If _clause.JoinConditions.ContainsKey(ColumnNames.UsrAlt_ApCprb) Then
                         Return _clause.JoinConditions(ColumnNames.UsrAlt_ApCprb)
                     Else
-                        Dim where As JoinCondition = New JoinCondition(ColumnNames.UsrAlt_ApCprb, Parameters.UsrAlt_ApCprb, "", WhereParameter.Operand.EqualTo, False, Nothing, "ApuracaoCPRB")
+                        Dim where As JoinCondition = New JoinCondition(ColumnNames.UsrAlt_ApCprb, Parameters.UsrAlt_ApCprb, "", WhereParameter.Operand.Equal, False, Nothing, "ApuracaoCPRB")
                         _clause.AddJoinCondition(where)
                         Return where
                     End If
@@ -2878,7 +2878,7 @@ Public MustInherit Class _ApuracaoCPRB
                     If _clause.JoinConditions.ContainsKey(ColumnNames.Adicao_ApCprb) Then
                         Return _clause.JoinConditions(ColumnNames.Adicao_ApCprb)
                     Else
-                        Dim where As JoinCondition = New JoinCondition(ColumnNames.Adicao_ApCprb, Parameters.Adicao_ApCprb, "", WhereParameter.Operand.EqualTo, False, Nothing, "ApuracaoCPRB")
+                        Dim where As JoinCondition = New JoinCondition(ColumnNames.Adicao_ApCprb, Parameters.Adicao_ApCprb, "", WhereParameter.Operand.Equal, False, Nothing, "ApuracaoCPRB")
                         _clause.AddJoinCondition(where)
                         Return where
                     End If
@@ -2891,7 +2891,7 @@ Public MustInherit Class _ApuracaoCPRB
                     If _clause.JoinConditions.ContainsKey(ColumnNames.PerRedContribAutomatico_ApCprb) Then
                         Return _clause.JoinConditions(ColumnNames.PerRedContribAutomatico_ApCprb)
                     Else
-                        Dim where As JoinCondition = New JoinCondition(ColumnNames.PerRedContribAutomatico_ApCprb, Parameters.PerRedContribAutomatico_ApCprb, "", WhereParameter.Operand.EqualTo, False, Nothing, "ApuracaoCPRB")
+                        Dim where As JoinCondition = New JoinCondition(ColumnNames.PerRedContribAutomatico_ApCprb, Parameters.PerRedContribAutomatico_ApCprb, "", WhereParameter.Operand.Equal, False, Nothing, "ApuracaoCPRB")
                         _clause.AddJoinCondition(where)
                         Return where
                     End If

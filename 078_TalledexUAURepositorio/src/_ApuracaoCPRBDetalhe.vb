@@ -1930,7 +1930,6 @@ Public MustInherit Class _ApuracaoCPRBDetalhe
     ''' COM-visible copy of ColumnNames, reached through ColumnNamesCOM. Every string must stay
     ''' identical to the matching constant.
     ''' </summary>
-    <ClassInterface(ClassInterfaceType.None)> _
     <Microsoft.VisualBasic.ComClass()> _
     Public Class ApuracaoCPRBDetalheColumnNames
 

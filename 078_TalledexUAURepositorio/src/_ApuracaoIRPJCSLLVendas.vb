@@ -1553,7 +1553,6 @@ Public MustInherit Class _ApuracaoIRPJCSLLVendas
 	''' COM-visible copy of the ColumnNames constants, which COM callers cannot read as Const
 	''' fields. Both lists must spell the same names.
 	''' </summary>
-	<ClassInterface(ClassInterfaceType.None)> _
 	<ComClass()> _
 	Public Class ApuracaoIRPJCSLLVendasColumnNames
 	

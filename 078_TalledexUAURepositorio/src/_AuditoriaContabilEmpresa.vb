@@ -1291,10 +1291,9 @@ Public MustInherit Class _AuditoriaContabilEmpresa
 	#Region "AuditoriaContabilEmpresaColumnNames"
 
 	''' <summary>
-	''' With ClassInterfaceType.None and ComClass, COM clients see this type through its ComClass
+	''' With ComClass, COM clients see this type through its ComClass
 	''' interface.
 	''' </summary>
-	<ClassInterface(ClassInterfaceType.None)>
 	<ComClass()>
     Public Class AuditoriaContabilEmpresaColumnNames
 

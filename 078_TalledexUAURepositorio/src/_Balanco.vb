@@ -350,7 +350,6 @@ Public MustInherit Class _Balanco
     ''' class is hidden from COM.
     ''' </summary>
     <Microsoft.VisualBasic.ComClass()>
-    <System.Runtime.InteropServices.ClassInterface(System.Runtime.InteropServices.ClassInterfaceType.None)>
     Public Class BalancoColumnNames
 
         Public ReadOnly Property NumMsc_bal() As String

@@ -459,7 +459,7 @@ Public MustInherit Class _BancoContaUsuarios
             Get
 				' Every read of a TearOff property builds a new parameter and registers it with
 				' the query. Reading it twice adds two conditions.
-				Dim parametro As WhereParameter = New WhereParameter(ColumnNames.Empresa_BcoCont, _BancoContaUsuarios.Parameters.Empresa_BcoCont, WhereParameter.Operand.EqualTo)
+				Dim parametro As WhereParameter = New WhereParameter(ColumnNames.Empresa_BcoCont, _BancoContaUsuarios.Parameters.Empresa_BcoCont, WhereParameter.Operand.Equal)
                 Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, parametro)
                 Return parametro
 			End Get
@@ -467,7 +467,7 @@ Public MustInherit Class _BancoContaUsuarios
 
 		Public ReadOnly Property Conta_BcoCont() As WhereParameter
             Get
-				Dim parametro As WhereParameter = New WhereParameter(ColumnNames.Conta_BcoCont, _BancoContaUsuarios.Parameters.Conta_BcoCont, WhereParameter.Operand.EqualTo)
+				Dim parametro As WhereParameter = New WhereParameter(ColumnNames.Conta_BcoCont, _BancoContaUsuarios.Parameters.Conta_BcoCont, WhereParameter.Operand.Equal)
                 Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, parametro)
                 Return parametro
 			End Get
@@ -475,7 +475,7 @@ Public MustInherit Class _BancoContaUsuarios
 
 		Public ReadOnly Property Banco_BcoCont() As WhereParameter
             Get
-				Dim parametro As WhereParameter = New WhereParameter(ColumnNames.Banco_BcoCont, _BancoContaUsuarios.Parameters.Banco_BcoCont, WhereParameter.Operand.EqualTo)
+				Dim parametro As WhereParameter = New WhereParameter(ColumnNames.Banco_BcoCont, _BancoContaUsuarios.Parameters.Banco_BcoCont, WhereParameter.Operand.Equal)
                 Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, parametro)
                 Return parametro
 			End Get
@@ -483,7 +483,7 @@ Public MustInherit Class _BancoContaUsuarios
 
 		Public ReadOnly Property Usuario_BcoCont() As WhereParameter
             Get
-				Dim parametro As WhereParameter = New WhereParameter(ColumnNames.Usuario_BcoCont, _BancoContaUsuarios.Parameters.Usuario_BcoCont, WhereParameter.Operand.EqualTo)
+				Dim parametro As WhereParameter = New WhereParameter(ColumnNames.Usuario_BcoCont, _BancoContaUsuarios.Parameters.Usuario_BcoCont, WhereParameter.Operand.Equal)
                 Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, parametro)
                 Return parametro
 			End Get
@@ -491,7 +491,7 @@ Public MustInherit Class _BancoContaUsuarios
 
 		Public ReadOnly Property UsrCAd_BcoCont() As WhereParameter
             Get
-				Dim parametro As WhereParameter = New WhereParameter(ColumnNames.UsrCAd_BcoCont, _BancoContaUsuarios.Parameters.UsrCAd_BcoCont, WhereParameter.Operand.EqualTo)
+				Dim parametro As WhereParameter = New WhereParameter(ColumnNames.UsrCAd_BcoCont, _BancoContaUsuarios.Parameters.UsrCAd_BcoCont, WhereParameter.Operand.Equal)
                 Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, parametro)
                 Return parametro
 			End Get
@@ -499,7 +499,7 @@ Public MustInherit Class _BancoContaUsuarios
 
 		Public ReadOnly Property DataCad_BcoCont() As WhereParameter
             Get
-				Dim parametro As WhereParameter = New WhereParameter(ColumnNames.DataCad_BcoCont, _BancoContaUsuarios.Parameters.DataCad_BcoCont, WhereParameter.Operand.EqualTo)
+				Dim parametro As WhereParameter = New WhereParameter(ColumnNames.DataCad_BcoCont, _BancoContaUsuarios.Parameters.DataCad_BcoCont, WhereParameter.Operand.Equal)
                 Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, parametro)
                 Return parametro
 			End Get
@@ -716,7 +716,7 @@ Public MustInherit Class _BancoContaUsuarios
 			If Me._joinparameter.JoinConditions.ContainsKey(keyColumn) Then
 				result = Me._joinparameter.JoinConditions(keyColumn)
 			Else
-				result = New JoinCondition(keyColumn, ColumnParameter, "", WhereParameter.Operand.EqualTo, False, Nothing, Nothing)
+				result = New JoinCondition(keyColumn, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
 				Me._joinparameter.AddJoinCondition(result)
 			End If
 	
@@ -740,7 +740,7 @@ Public MustInherit Class _BancoContaUsuarios
 				If _clause.JoinConditions.ContainsKey("Empresa_BcoCont") Then
 					condicao = _clause.JoinConditions("Empresa_BcoCont")
 				Else
-					condicao = New JoinCondition("Empresa_BcoCont", _BancoContaUsuarios.Parameters.Empresa_BcoCont, "", WhereParameter.Operand.EqualTo, False, Nothing, "BancoContaUsuarios")
+					condicao = New JoinCondition("Empresa_BcoCont", _BancoContaUsuarios.Parameters.Empresa_BcoCont, "", WhereParameter.Operand.Equal, False, Nothing, "BancoContaUsuarios")
 					_clause.AddJoinCondition(condicao)
 				End If
 
@@ -755,7 +755,7 @@ Public MustInherit Class _BancoContaUsuarios
 				If _clause.JoinConditions.ContainsKey("Conta_BcoCont") Then
 					condicao = _clause.JoinConditions("Conta_BcoCont")
 				Else
-					condicao = New JoinCondition("Conta_BcoCont", _BancoContaUsuarios.Parameters.Conta_BcoCont, "", WhereParameter.Operand.EqualTo, False, Nothing, "BancoContaUsuarios")
+					condicao = New JoinCondition("Conta_BcoCont", _BancoContaUsuarios.Parameters.Conta_BcoCont, "", WhereParameter.Operand.Equal, False, Nothing, "BancoContaUsuarios")
 					_clause.AddJoinCondition(condicao)
 				End If
 
@@ -770,7 +770,7 @@ Public MustInherit Class _BancoContaUsuarios
 				If _clause.JoinConditions.ContainsKey("Banco_BcoCont") Then
 					condicao = _clause.JoinConditions("Banco_BcoCont")
 				Else
-					condicao = New JoinCondition("Banco_BcoCont", _BancoContaUsuarios.Parameters.Banco_BcoCont, "", WhereParameter.Operand.EqualTo, False, Nothing, "BancoContaUsuarios")
+					condicao = New JoinCondition("Banco_BcoCont", _BancoContaUsuarios.Parameters.Banco_BcoCont, "", WhereParameter.Operand.Equal, False, Nothing, "BancoContaUsuarios")
 					_clause.AddJoinCondition(condicao)
 				End If
 
@@ -785,7 +785,7 @@ Public MustInherit Class _BancoContaUsuarios
 				If _clause.JoinConditions.ContainsKey("Usuario_BcoCont") Then
 					condicao = _clause.JoinConditions("Usuario_BcoCont")
 				Else
-					condicao = New JoinCondition("Usuario_BcoCont", _BancoContaUsuarios.Parameters.Usuario_BcoCont, "", WhereParameter.Operand.EqualTo, False, Nothing, "BancoContaUsuarios")
+					condicao = New JoinCondition("Usuario_BcoCont", _BancoContaUsuarios.Parameters.Usuario_BcoCont, "", WhereParameter.Operand.Equal, False, Nothing, "BancoContaUsuarios")
 					_clause.AddJoinCondition(condicao)
 				End If
 
@@ -800,7 +800,7 @@ Public MustInherit Class _BancoContaUsuarios
 				If _clause.JoinConditions.ContainsKey("UsrCAd_BcoCont") Then
 					condicao = _clause.JoinConditions("UsrCAd_BcoCont")
 				Else
-					condicao = New JoinCondition("UsrCAd_BcoCont", _BancoContaUsuarios.Parameters.UsrCAd_BcoCont, "", WhereParameter.Operand.EqualTo, False, Nothing, "BancoContaUsuarios")
+					condicao = New JoinCondition("UsrCAd_BcoCont", _BancoContaUsuarios.Parameters.UsrCAd_BcoCont, "", WhereParameter.Operand.Equal, False, Nothing, "BancoContaUsuarios")
 					_clause.AddJoinCondition(condicao)
 				End If
 
@@ -815,7 +815,7 @@ Public MustInherit Class _BancoContaUsuarios
 				If _clause.JoinConditions.ContainsKey("DataCad_BcoCont") Then
 					condicao = _clause.JoinConditions("DataCad_BcoCont")
 				Else
-					condicao = New JoinCondition("DataCad_BcoCont", _BancoContaUsuarios.Parameters.DataCad_BcoCont, "", WhereParameter.Operand.EqualTo, False, Nothing, "BancoContaUsuarios")
+					condicao = New JoinCondition("DataCad_BcoCont", _BancoContaUsuarios.Parameters.DataCad_BcoCont, "", WhereParameter.Operand.Equal, False, Nothing, "BancoContaUsuarios")
 					_clause.AddJoinCondition(condicao)
 				End If
 

@@ -477,13 +477,12 @@ Partial Public MustInherit Class _BoletoConfirmado
     End Class
 
     ''' <summary>
-    ''' ComClass has Visual Basic register this class for COM. ClassInterfaceType.None stops .NET
-    ''' from generating a class interface of its own. COM clients therefore see only the members
+    ''' ComClass has Visual Basic register this class for COM.
+    ''' COM clients therefore see only the members
     ''' declared on _BoletoConfirmadoColumnNames, and a public property added to the class alone is
     ''' invisible to them.
     ''' </summary>
     <Microsoft.VisualBasic.ComClass()>
-    <System.Runtime.InteropServices.ClassInterface(System.Runtime.InteropServices.ClassInterfaceType.None)>
     Public Class BoletoConfirmadoColumnNames
         Implements _BoletoConfirmado.BoletoConfirmadoColumnNames._BoletoConfirmadoColumnNames
 

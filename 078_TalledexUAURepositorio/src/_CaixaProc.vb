@@ -434,7 +434,6 @@ Public MustInherit Class _CaixaProc
 			Public Const ValorProc_CxProc As String = "ValorProc_CxProc" 
 	End Class	
 	
-		<System.Runtime.InteropServices.ClassInterface(System.Runtime.InteropServices.ClassInterfaceType.None)>
 		<ComClass()>
 		Public class CaixaProcColumnNames
 		

@@ -19,7 +19,6 @@ Public MustInherit Class _CampanhaDescontoParcelas
 	''' Exposes the column names to COM clients as instance properties. ColumnNames is hidden
 	''' from COM and holds only constants.
 	''' </summary>
-	<ClassInterface(ClassInterfaceType.None)>
 	<ComClass()>
 	Public Class CampanhaDescontoParcelasColumnNames
 

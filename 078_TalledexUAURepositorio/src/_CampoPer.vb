@@ -45,7 +45,7 @@ Public MustInherit Class _CampoPer
 
             Public ReadOnly Property Empresa_cper() As WhereParameter
                 Get
-                    Dim where As WhereParameter = New WhereParameter(ColumnNames.Empresa_cper, _CampoPer.Parameters.Empresa_cper, WhereParameter.Operand.EQ)
+                    Dim where As WhereParameter = New WhereParameter(ColumnNames.Empresa_cper, _CampoPer.Parameters.Empresa_cper, WhereParameter.Operand.Equal)
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
                     Return where
                 End Get
@@ -53,7 +53,7 @@ Public MustInherit Class _CampoPer
 
             Public ReadOnly Property NumProd_cper() As WhereParameter
                 Get
-                    Dim where As WhereParameter = New WhereParameter(ColumnNames.NumProd_cper, _CampoPer.Parameters.NumProd_cper, WhereParameter.Operand.EQ)
+                    Dim where As WhereParameter = New WhereParameter(ColumnNames.NumProd_cper, _CampoPer.Parameters.NumProd_cper, WhereParameter.Operand.Equal)
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
                     Return where
                 End Get
@@ -61,7 +61,7 @@ Public MustInherit Class _CampoPer
 
             Public ReadOnly Property Campo_cper() As WhereParameter
                 Get
-                    Dim where As WhereParameter = New WhereParameter(ColumnNames.Campo_cper, _CampoPer.Parameters.Campo_cper, WhereParameter.Operand.EQ)
+                    Dim where As WhereParameter = New WhereParameter(ColumnNames.Campo_cper, _CampoPer.Parameters.Campo_cper, WhereParameter.Operand.Equal)
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
                     Return where
                 End Get
@@ -69,7 +69,7 @@ Public MustInherit Class _CampoPer
 
             Public ReadOnly Property Desc_cper() As WhereParameter
                 Get
-                    Dim where As WhereParameter = New WhereParameter(ColumnNames.Desc_cper, _CampoPer.Parameters.Desc_cper, WhereParameter.Operand.EQ)
+                    Dim where As WhereParameter = New WhereParameter(ColumnNames.Desc_cper, _CampoPer.Parameters.Desc_cper, WhereParameter.Operand.Equal)
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
                     Return where
                 End Get
@@ -77,7 +77,7 @@ Public MustInherit Class _CampoPer
 
             Public ReadOnly Property Tamanho_cper() As WhereParameter
                 Get
-                    Dim where As WhereParameter = New WhereParameter(ColumnNames.Tamanho_cper, _CampoPer.Parameters.Tamanho_cper, WhereParameter.Operand.EQ)
+                    Dim where As WhereParameter = New WhereParameter(ColumnNames.Tamanho_cper, _CampoPer.Parameters.Tamanho_cper, WhereParameter.Operand.Equal)
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
                     Return where
                 End Get
@@ -85,7 +85,7 @@ Public MustInherit Class _CampoPer
 
             Public ReadOnly Property Ordem_cper() As WhereParameter
                 Get
-                    Dim where As WhereParameter = New WhereParameter(ColumnNames.Ordem_cper, _CampoPer.Parameters.Ordem_cper, WhereParameter.Operand.EQ)
+                    Dim where As WhereParameter = New WhereParameter(ColumnNames.Ordem_cper, _CampoPer.Parameters.Ordem_cper, WhereParameter.Operand.Equal)
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
                     Return where
                 End Get
@@ -93,7 +93,7 @@ Public MustInherit Class _CampoPer
 
             Public ReadOnly Property Tipo_cper() As WhereParameter
                 Get
-                    Dim where As WhereParameter = New WhereParameter(ColumnNames.Tipo_cper, _CampoPer.Parameters.Tipo_cper, WhereParameter.Operand.EQ)
+                    Dim where As WhereParameter = New WhereParameter(ColumnNames.Tipo_cper, _CampoPer.Parameters.Tipo_cper, WhereParameter.Operand.Equal)
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
                     Return where
                 End Get
@@ -914,7 +914,7 @@ Public MustInherit Class _CampoPer
                     If _clause.JoinConditions.ContainsKey(ColumnNames.Empresa_cper) Then
                         where = _clause.JoinConditions(ColumnNames.Empresa_cper)
                     Else
-                        where = New JoinCondition(ColumnNames.Empresa_cper, _CampoPer.Parameters.Empresa_cper, "", WhereParameter.Operand.EQ, False, Nothing, "CampoPer")
+                        where = New JoinCondition(ColumnNames.Empresa_cper, _CampoPer.Parameters.Empresa_cper, "", WhereParameter.Operand.Equal, False, Nothing, "CampoPer")
                         _clause.AddJoinCondition(where)
                     End If
                     Return where
@@ -927,7 +927,7 @@ Public MustInherit Class _CampoPer
                     If _clause.JoinConditions.ContainsKey(ColumnNames.NumProd_cper) Then
                         where = _clause.JoinConditions(ColumnNames.NumProd_cper)
                     Else
-                        where = New JoinCondition(ColumnNames.NumProd_cper, _CampoPer.Parameters.NumProd_cper, "", WhereParameter.Operand.EQ, False, Nothing, "CampoPer")
+                        where = New JoinCondition(ColumnNames.NumProd_cper, _CampoPer.Parameters.NumProd_cper, "", WhereParameter.Operand.Equal, False, Nothing, "CampoPer")
                         _clause.AddJoinCondition(where)
                     End If
                     Return where
@@ -940,7 +940,7 @@ Public MustInherit Class _CampoPer
                     If _clause.JoinConditions.ContainsKey(ColumnNames.Campo_cper) Then
                         where = _clause.JoinConditions(ColumnNames.Campo_cper)
                     Else
-                        where = New JoinCondition(ColumnNames.Campo_cper, _CampoPer.Parameters.Campo_cper, "", WhereParameter.Operand.EQ, False, Nothing, "CampoPer")
+                        where = New JoinCondition(ColumnNames.Campo_cper, _CampoPer.Parameters.Campo_cper, "", WhereParameter.Operand.Equal, False, Nothing, "CampoPer")
                         _clause.AddJoinCondition(where)
                     End If
                     Return where
@@ -953,7 +953,7 @@ Public MustInherit Class _CampoPer
                     If _clause.JoinConditions.ContainsKey(ColumnNames.Desc_cper) Then
                         where = _clause.JoinConditions(ColumnNames.Desc_cper)
                     Else
-                        where = New JoinCondition(ColumnNames.Desc_cper, _CampoPer.Parameters.Desc_cper, "", WhereParameter.Operand.EQ, False, Nothing, "CampoPer")
+                        where = New JoinCondition(ColumnNames.Desc_cper, _CampoPer.Parameters.Desc_cper, "", WhereParameter.Operand.Equal, False, Nothing, "CampoPer")
                         _clause.AddJoinCondition(where)
                     End If
                     Return where
@@ -966,7 +966,7 @@ Public MustInherit Class _CampoPer
                     If _clause.JoinConditions.ContainsKey(ColumnNames.Tamanho_cper) Then
                         where = _clause.JoinConditions(ColumnNames.Tamanho_cper)
                     Else
-                        where = New JoinCondition(ColumnNames.Tamanho_cper, _CampoPer.Parameters.Tamanho_cper, "", WhereParameter.Operand.EQ, False, Nothing, "CampoPer")
+                        where = New JoinCondition(ColumnNames.Tamanho_cper, _CampoPer.Parameters.Tamanho_cper, "", WhereParameter.Operand.Equal, False, Nothing, "CampoPer")
                         _clause.AddJoinCondition(where)
                     End If
                     Return where
@@ -979,7 +979,7 @@ Public MustInherit Class _CampoPer
                     If _clause.JoinConditions.ContainsKey(ColumnNames.Ordem_cper) Then
                         where = _clause.JoinConditions(ColumnNames.Ordem_cper)
                     Else
-                        where = New JoinCondition(ColumnNames.Ordem_cper, _CampoPer.Parameters.Ordem_cper, "", WhereParameter.Operand.EQ, False, Nothing, "CampoPer")
+                        where = New JoinCondition(ColumnNames.Ordem_cper, _CampoPer.Parameters.Ordem_cper, "", WhereParameter.Operand.Equal, False, Nothing, "CampoPer")
                         _clause.AddJoinCondition(where)
                     End If
                     Return where
@@ -992,7 +992,7 @@ Public MustInherit Class _CampoPer
                     If _clause.JoinConditions.ContainsKey(ColumnNames.Tipo_cper) Then
                         where = _clause.JoinConditions(ColumnNames.Tipo_cper)
                     Else
-                        where = New JoinCondition(ColumnNames.Tipo_cper, _CampoPer.Parameters.Tipo_cper, "", WhereParameter.Operand.EQ, False, Nothing, "CampoPer")
+                        where = New JoinCondition(ColumnNames.Tipo_cper, _CampoPer.Parameters.Tipo_cper, "", WhereParameter.Operand.Equal, False, Nothing, "CampoPer")
                         _clause.AddJoinCondition(where)
                     End If
                     Return where
@@ -1046,7 +1046,7 @@ Public MustInherit Class _CampoPer
             If Me._joinparameter.JoinConditions.ContainsKey(ColumnName) Then
                 where = Me._joinparameter.JoinConditions(ColumnName)
             Else
-                where = New JoinCondition(ColumnName, ColumnParameter, "", Talledex.UAU.DAL.WhereParameter.Operand.EQ, False, Nothing, Nothing)
+                where = New JoinCondition(ColumnName, ColumnParameter, "", Talledex.UAU.DAL.WhereParameter.Operand.Equal, False, Nothing, Nothing)
                 Me._joinparameter.AddJoinCondition(where)
             End If
 

@@ -1047,10 +1047,9 @@ Public MustInherit Class _CargoEmpresa
 	End Class
 	
 	''' <summary>
-	''' COM-visible version of the column names. ClassInterfaceType.None together with ComClass
+	''' COM-visible version of the column names. ComClass
 	''' exposes only the generated interface, so adding members here changes that interface.
 	''' </summary>
-	<System.Runtime.InteropServices.ClassInterface(System.Runtime.InteropServices.ClassInterfaceType.None)> _
 	<Microsoft.VisualBasic.ComClass()> _
     Public Class CargoEmpresaColumnNames
 

@@ -88,7 +88,7 @@ Public MustInherit Class _Cargos
 
 			Public ReadOnly Property Cod_cad() As WhereParameter
 				Get
-					Dim where As WhereParameter = New WhereParameter(ColumnNames.Cod_cad, Parameters.Cod_cad, WhereParameter.Operand.Nothing)
+					Dim where As WhereParameter = New WhereParameter(ColumnNames.Cod_cad, Parameters.Cod_cad, WhereParameter.Operand.Equal)
 					Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
 					Return where
 				End Get
@@ -96,7 +96,7 @@ Public MustInherit Class _Cargos
 
 			Public ReadOnly Property Descr_cad() As WhereParameter
 				Get
-					Dim where As WhereParameter = New WhereParameter(ColumnNames.Descr_cad, Parameters.Descr_cad, WhereParameter.Operand.Nothing)
+					Dim where As WhereParameter = New WhereParameter(ColumnNames.Descr_cad, Parameters.Descr_cad, WhereParameter.Operand.Equal)
 					Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
 					Return where
 				End Get
@@ -104,7 +104,7 @@ Public MustInherit Class _Cargos
 
 			Public ReadOnly Property Anexos_cad() As WhereParameter
 				Get
-					Dim where As WhereParameter = New WhereParameter(ColumnNames.Anexos_cad, Parameters.Anexos_cad, WhereParameter.Operand.Nothing)
+					Dim where As WhereParameter = New WhereParameter(ColumnNames.Anexos_cad, Parameters.Anexos_cad, WhereParameter.Operand.Equal)
 					Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
 					Return where
 				End Get
@@ -112,7 +112,7 @@ Public MustInherit Class _Cargos
 
 			Public ReadOnly Property Atributos_cad() As WhereParameter
 				Get
-					Dim where As WhereParameter = New WhereParameter(ColumnNames.Atributos_cad, Parameters.Atributos_cad, WhereParameter.Operand.Nothing)
+					Dim where As WhereParameter = New WhereParameter(ColumnNames.Atributos_cad, Parameters.Atributos_cad, WhereParameter.Operand.Equal)
 					Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
 					Return where
 				End Get
@@ -120,7 +120,7 @@ Public MustInherit Class _Cargos
 
 			Public ReadOnly Property UsrCad_cad() As WhereParameter
 				Get
-					Dim where As WhereParameter = New WhereParameter(ColumnNames.UsrCad_cad, Parameters.UsrCad_cad, WhereParameter.Operand.Nothing)
+					Dim where As WhereParameter = New WhereParameter(ColumnNames.UsrCad_cad, Parameters.UsrCad_cad, WhereParameter.Operand.Equal)
 					Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
 					Return where
 				End Get
@@ -128,7 +128,7 @@ Public MustInherit Class _Cargos
 
 			Public ReadOnly Property DataCad_cad() As WhereParameter
 				Get
-					Dim where As WhereParameter = New WhereParameter(ColumnNames.DataCad_cad, Parameters.DataCad_cad, WhereParameter.Operand.Nothing)
+					Dim where As WhereParameter = New WhereParameter(ColumnNames.DataCad_cad, Parameters.DataCad_cad, WhereParameter.Operand.Equal)
 					Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
 					Return where
 				End Get
@@ -136,7 +136,7 @@ Public MustInherit Class _Cargos
 
 			Public ReadOnly Property UsrAlt_cad() As WhereParameter
 				Get
-					Dim where As WhereParameter = New WhereParameter(ColumnNames.UsrAlt_cad, Parameters.UsrAlt_cad, WhereParameter.Operand.Nothing)
+					Dim where As WhereParameter = New WhereParameter(ColumnNames.UsrAlt_cad, Parameters.UsrAlt_cad, WhereParameter.Operand.Equal)
 					Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
 					Return where
 				End Get
@@ -144,7 +144,7 @@ Public MustInherit Class _Cargos
 
 			Public ReadOnly Property DataAlt_cad() As WhereParameter
 				Get
-					Dim where As WhereParameter = New WhereParameter(ColumnNames.DataAlt_cad, Parameters.DataAlt_cad, WhereParameter.Operand.Nothing)
+					Dim where As WhereParameter = New WhereParameter(ColumnNames.DataAlt_cad, Parameters.DataAlt_cad, WhereParameter.Operand.Equal)
 					Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
 					Return where
 				End Get
@@ -152,7 +152,7 @@ Public MustInherit Class _Cargos
 
 			Public ReadOnly Property AtInat_Cad() As WhereParameter
 				Get
-					Dim where As WhereParameter = New WhereParameter(ColumnNames.AtInat_Cad, Parameters.AtInat_Cad, WhereParameter.Operand.Nothing)
+					Dim where As WhereParameter = New WhereParameter(ColumnNames.AtInat_Cad, Parameters.AtInat_Cad, WhereParameter.Operand.Equal)
 					Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
 					Return where
 				End Get
@@ -160,7 +160,7 @@ Public MustInherit Class _Cargos
 
 			Public ReadOnly Property CodCbo_Cad() As WhereParameter
 				Get
-					Dim where As WhereParameter = New WhereParameter(ColumnNames.CodCbo_Cad, Parameters.CodCbo_Cad, WhereParameter.Operand.Nothing)
+					Dim where As WhereParameter = New WhereParameter(ColumnNames.CodCbo_Cad, Parameters.CodCbo_Cad, WhereParameter.Operand.Equal)
 					Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
 					Return where
 				End Get
@@ -676,7 +676,7 @@ Public MustInherit Class _Cargos
 						where = _clause.JoinConditions(ColumnNames.Cod_cad)
 					Else
 						' The last argument names the table, Cargos, that owns the column.
-						where = New JoinCondition(ColumnNames.Cod_cad, Parameters.Cod_cad, "", WhereParameter.Operand.Nothing, False, Nothing, "Cargos")
+						where = New JoinCondition(ColumnNames.Cod_cad, Parameters.Cod_cad, "", WhereParameter.Operand.Equal, False, Nothing, "Cargos")
 						_clause.AddJoinCondition(where)
 					End If
 					Return where
@@ -689,7 +689,7 @@ Public MustInherit Class _Cargos
 					If _clause.JoinConditions.ContainsKey(ColumnNames.Descr_cad) Then
 						where = _clause.JoinConditions(ColumnNames.Descr_cad)
 					Else
-						where = New JoinCondition(ColumnNames.Descr_cad, Parameters.Descr_cad, "", WhereParameter.Operand.Nothing, False, Nothing, "Cargos")
+						where = New JoinCondition(ColumnNames.Descr_cad, Parameters.Descr_cad, "", WhereParameter.Operand.Equal, False, Nothing, "Cargos")
 						_clause.AddJoinCondition(where)
 					End If
 					Return where
@@ -702,7 +702,7 @@ Public MustInherit Class _Cargos
 					If _clause.JoinConditions.ContainsKey(ColumnNames.Anexos_cad) Then
 						where = _clause.JoinConditions(ColumnNames.Anexos_cad)
 					Else
-						where = New JoinCondition(ColumnNames.Anexos_cad, Parameters.Anexos_cad, "", WhereParameter.Operand.Nothing, False, Nothing, "Cargos")
+						where = New JoinCondition(ColumnNames.Anexos_cad, Parameters.Anexos_cad, "", WhereParameter.Operand.Equal, False, Nothing, "Cargos")
 						_clause.AddJoinCondition(where)
 					End If
 					Return where
@@ -715,7 +715,7 @@ Public MustInherit Class _Cargos
 					If _clause.JoinConditions.ContainsKey(ColumnNames.Atributos_cad) Then
 						where = _clause.JoinConditions(ColumnNames.Atributos_cad)
 					Else
-						where = New JoinCondition(ColumnNames.Atributos_cad, Parameters.Atributos_cad, "", WhereParameter.Operand.Nothing, False, Nothing, "Cargos")
+						where = New JoinCondition(ColumnNames.Atributos_cad, Parameters.Atributos_cad, "", WhereParameter.Operand.Equal, False, Nothing, "Cargos")
 						_clause.AddJoinCondition(where)
 					End If
 					Return where
@@ -728,7 +728,7 @@ Public MustInherit Class _Cargos
 					If _clause.JoinConditions.ContainsKey(ColumnNames.UsrCad_cad) Then
 						where = _clause.JoinConditions(ColumnNames.UsrCad_cad)
 					Else
-						where = New JoinCondition(ColumnNames.UsrCad_cad, Parameters.UsrCad_cad, "", WhereParameter.Operand.Nothing, False, Nothing, "Cargos")
+						where = New JoinCondition(ColumnNames.UsrCad_cad, Parameters.UsrCad_cad, "", WhereParameter.Operand.Equal, False, Nothing, "Cargos")
 						_clause.AddJoinCondition(where)
 					End If
 					Return where
@@ -741,7 +741,7 @@ Public MustInherit Class _Cargos
 					If _clause.JoinConditions.ContainsKey(ColumnNames.DataCad_cad) Then
 						where = _clause.JoinConditions(ColumnNames.DataCad_cad)
 					Else
-						where = New JoinCondition(ColumnNames.DataCad_cad, Parameters.DataCad_cad, "", WhereParameter.Operand.Nothing, False, Nothing, "Cargos")
+						where = New JoinCondition(ColumnNames.DataCad_cad, Parameters.DataCad_cad, "", WhereParameter.Operand.Equal, False, Nothing, "Cargos")
 						_clause.AddJoinCondition(where)
 					End If
 					Return where
@@ -754,7 +754,7 @@ Public MustInherit Class _Cargos
 					If _clause.JoinConditions.ContainsKey(ColumnNames.UsrAlt_cad) Then
 						where = _clause.JoinConditions(ColumnNames.UsrAlt_cad)
 					Else
-						where = New JoinCondition(ColumnNames.UsrAlt_cad, Parameters.UsrAlt_cad, "", WhereParameter.Operand.Nothing, False, Nothing, "Cargos")
+						where = New JoinCondition(ColumnNames.UsrAlt_cad, Parameters.UsrAlt_cad, "", WhereParameter.Operand.Equal, False, Nothing, "Cargos")
 						_clause.AddJoinCondition(where)
 					End If
 					Return where
@@ -767,7 +767,7 @@ Public MustInherit Class _Cargos
 					If _clause.JoinConditions.ContainsKey(ColumnNames.DataAlt_cad) Then
 						where = _clause.JoinConditions(ColumnNames.DataAlt_cad)
 					Else
-						where = New JoinCondition(ColumnNames.DataAlt_cad, Parameters.DataAlt_cad, "", WhereParameter.Operand.Nothing, False, Nothing, "Cargos")
+						where = New JoinCondition(ColumnNames.DataAlt_cad, Parameters.DataAlt_cad, "", WhereParameter.Operand.Equal, False, Nothing, "Cargos")
 						_clause.AddJoinCondition(where)
 					End If
 					Return where
@@ -780,7 +780,7 @@ Public MustInherit Class _Cargos
 					If _clause.JoinConditions.ContainsKey(ColumnNames.AtInat_Cad) Then
 						where = _clause.JoinConditions(ColumnNames.AtInat_Cad)
 					Else
-						where = New JoinCondition(ColumnNames.AtInat_Cad, Parameters.AtInat_Cad, "", WhereParameter.Operand.Nothing, False, Nothing, "Cargos")
+						where = New JoinCondition(ColumnNames.AtInat_Cad, Parameters.AtInat_Cad, "", WhereParameter.Operand.Equal, False, Nothing, "Cargos")
 						_clause.AddJoinCondition(where)
 					End If
 					Return where
@@ -793,7 +793,7 @@ Public MustInherit Class _Cargos
 					If _clause.JoinConditions.ContainsKey(ColumnNames.CodCbo_Cad) Then
 						where = _clause.JoinConditions(ColumnNames.CodCbo_Cad)
 					Else
-						where = New JoinCondition(ColumnNames.CodCbo_Cad, Parameters.CodCbo_Cad, "", WhereParameter.Operand.Nothing, False, Nothing, "Cargos")
+						where = New JoinCondition(ColumnNames.CodCbo_Cad, Parameters.CodCbo_Cad, "", WhereParameter.Operand.Equal, False, Nothing, "Cargos")
 						_clause.AddJoinCondition(where)
 					End If
 					Return where
@@ -842,7 +842,7 @@ Public MustInherit Class _Cargos
 			If Me._joinparameter.JoinConditions.ContainsKey(key) Then
 				jCondition = Me._joinparameter.JoinConditions(key)
 			Else
-				jCondition = New JoinCondition(key, ColumnParameter, "", WhereParameter.Operand.Nothing, False, Nothing, Nothing)
+				jCondition = New JoinCondition(key, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
 				Me._joinparameter.AddJoinCondition(jCondition)
 			End If
 

@@ -493,7 +493,6 @@ Public Function ColumnNamesCOM() As CatAgenteCausaAcidColumnNames
        Return dt
 End Function
 
-<ClassInterface(ClassInterfaceType.None)>
 <ComClass()>
 Public Class CatAgenteCausaAcidColumnNames
 	Public Shadows ReadOnly Property NumCapRH_agAcid As string 

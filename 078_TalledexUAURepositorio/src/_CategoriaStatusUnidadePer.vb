@@ -29,7 +29,7 @@ Public MustInherit Class _CategoriaStatusUnidadePer
             ''' </summary>
             Public ReadOnly Property Num_csup() As Talledex.UAU.DAL.WhereParameter
                 Get
-                    Dim where As Talledex.UAU.DAL.WhereParameter = New Talledex.UAU.DAL.WhereParameter(ColumnNames.Num_csup, Parameters.Num_csup, Talledex.UAU.DAL.WhereParameter.Operand.EQ)
+                    Dim where As Talledex.UAU.DAL.WhereParameter = New Talledex.UAU.DAL.WhereParameter(ColumnNames.Num_csup, Parameters.Num_csup, Talledex.UAU.DAL.WhereParameter.Operand.Equal)
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
                     Return where
                 End Get
@@ -37,7 +37,7 @@ Public MustInherit Class _CategoriaStatusUnidadePer
 
             Public ReadOnly Property Desc_csup() As Talledex.UAU.DAL.WhereParameter
                 Get
-                    Dim where As Talledex.UAU.DAL.WhereParameter = New Talledex.UAU.DAL.WhereParameter(ColumnNames.Desc_csup, Parameters.Desc_csup, Talledex.UAU.DAL.WhereParameter.Operand.EQ)
+                    Dim where As Talledex.UAU.DAL.WhereParameter = New Talledex.UAU.DAL.WhereParameter(ColumnNames.Desc_csup, Parameters.Desc_csup, Talledex.UAU.DAL.WhereParameter.Operand.Equal)
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
                     Return where
                 End Get
@@ -45,7 +45,7 @@ Public MustInherit Class _CategoriaStatusUnidadePer
 
             Public ReadOnly Property StatusVendidoUnid_csup() As Talledex.UAU.DAL.WhereParameter
                 Get
-                    Dim where As Talledex.UAU.DAL.WhereParameter = New Talledex.UAU.DAL.WhereParameter(ColumnNames.StatusVendidoUnid_csup, Parameters.StatusVendidoUnid_csup, Talledex.UAU.DAL.WhereParameter.Operand.EQ)
+                    Dim where As Talledex.UAU.DAL.WhereParameter = New Talledex.UAU.DAL.WhereParameter(ColumnNames.StatusVendidoUnid_csup, Parameters.StatusVendidoUnid_csup, Talledex.UAU.DAL.WhereParameter.Operand.Equal)
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
                     Return where
                 End Get
@@ -53,7 +53,7 @@ Public MustInherit Class _CategoriaStatusUnidadePer
 
             Public ReadOnly Property AtInat_csup() As Talledex.UAU.DAL.WhereParameter
                 Get
-                    Dim where As Talledex.UAU.DAL.WhereParameter = New Talledex.UAU.DAL.WhereParameter(ColumnNames.AtInat_csup, Parameters.AtInat_csup, Talledex.UAU.DAL.WhereParameter.Operand.EQ)
+                    Dim where As Talledex.UAU.DAL.WhereParameter = New Talledex.UAU.DAL.WhereParameter(ColumnNames.AtInat_csup, Parameters.AtInat_csup, Talledex.UAU.DAL.WhereParameter.Operand.Equal)
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
                     Return where
                 End Get
@@ -61,7 +61,7 @@ Public MustInherit Class _CategoriaStatusUnidadePer
 
             Public ReadOnly Property DataCad_csup() As Talledex.UAU.DAL.WhereParameter
                 Get
-                    Dim where As Talledex.UAU.DAL.WhereParameter = New Talledex.UAU.DAL.WhereParameter(ColumnNames.DataCad_csup, Parameters.DataCad_csup, Talledex.UAU.DAL.WhereParameter.Operand.EQ)
+                    Dim where As Talledex.UAU.DAL.WhereParameter = New Talledex.UAU.DAL.WhereParameter(ColumnNames.DataCad_csup, Parameters.DataCad_csup, Talledex.UAU.DAL.WhereParameter.Operand.Equal)
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
                     Return where
                 End Get
@@ -783,7 +783,7 @@ Public MustInherit Class _CategoriaStatusUnidadePer
                     If _clause.JoinConditions.ContainsKey(ColumnNames.Num_csup) Then
                         Return _clause.JoinConditions(ColumnNames.Num_csup)
                     Else
-                        Dim join As Talledex.UAU.DAL.JoinCondition = New Talledex.UAU.DAL.JoinCondition(ColumnNames.Num_csup, Parameters.Num_csup, "", Talledex.UAU.DAL.WhereParameter.Operand.EQ, False, Nothing, "CategoriaStatusUnidadePer")
+                        Dim join As Talledex.UAU.DAL.JoinCondition = New Talledex.UAU.DAL.JoinCondition(ColumnNames.Num_csup, Parameters.Num_csup, "", Talledex.UAU.DAL.WhereParameter.Operand.Equal, False, Nothing, "CategoriaStatusUnidadePer")
                         _clause.AddJoinCondition(join)
                         Return join
                     End If
@@ -795,7 +795,7 @@ Public MustInherit Class _CategoriaStatusUnidadePer
                     If _clause.JoinConditions.ContainsKey(ColumnNames.Desc_csup) Then
                         Return _clause.JoinConditions(ColumnNames.Desc_csup)
                     Else
-                        Dim join As Talledex.UAU.DAL.JoinCondition = New Talledex.UAU.DAL.JoinCondition(ColumnNames.Desc_csup, Parameters.Desc_csup, "", Talledex.UAU.DAL.WhereParameter.Operand.EQ, False, Nothing, "CategoriaStatusUnidadePer")
+                        Dim join As Talledex.UAU.DAL.JoinCondition = New Talledex.UAU.DAL.JoinCondition(ColumnNames.Desc_csup, Parameters.Desc_csup, "", Talledex.UAU.DAL.WhereParameter.Operand.Equal, False, Nothing, "CategoriaStatusUnidadePer")
                         _clause.AddJoinCondition(join)
                         Return join
                     End If
@@ -807,7 +807,7 @@ Public MustInherit Class _CategoriaStatusUnidadePer
                     If _clause.JoinConditions.ContainsKey(ColumnNames.StatusVendidoUnid_csup) Then
                         Return _clause.JoinConditions(ColumnNames.StatusVendidoUnid_csup)
                     Else
-                        Dim join As Talledex.UAU.DAL.JoinCondition = New Talledex.UAU.DAL.JoinCondition(ColumnNames.StatusVendidoUnid_csup, Parameters.StatusVendidoUnid_csup, "", Talledex.UAU.DAL.WhereParameter.Operand.EQ, False, Nothing, "CategoriaStatusUnidadePer")
+                        Dim join As Talledex.UAU.DAL.JoinCondition = New Talledex.UAU.DAL.JoinCondition(ColumnNames.StatusVendidoUnid_csup, Parameters.StatusVendidoUnid_csup, "", Talledex.UAU.DAL.WhereParameter.Operand.Equal, False, Nothing, "CategoriaStatusUnidadePer")
                         _clause.AddJoinCondition(join)
                         Return join
                     End If
@@ -819,7 +819,7 @@ Public MustInherit Class _CategoriaStatusUnidadePer
                     If _clause.JoinConditions.ContainsKey(ColumnNames.AtInat_csup) Then
                         Return _clause.JoinConditions(ColumnNames.AtInat_csup)
                     Else
-                        Dim join As Talledex.UAU.DAL.JoinCondition = New Talledex.UAU.DAL.JoinCondition(ColumnNames.AtInat_csup, Parameters.AtInat_csup, "", Talledex.UAU.DAL.WhereParameter.Operand.EQ, False, Nothing, "CategoriaStatusUnidadePer")
+                        Dim join As Talledex.UAU.DAL.JoinCondition = New Talledex.UAU.DAL.JoinCondition(ColumnNames.AtInat_csup, Parameters.AtInat_csup, "", Talledex.UAU.DAL.WhereParameter.Operand.Equal, False, Nothing, "CategoriaStatusUnidadePer")
                         _clause.AddJoinCondition(join)
                         Return join
                     End If
@@ -831,7 +831,7 @@ Public MustInherit Class _CategoriaStatusUnidadePer
                     If _clause.JoinConditions.ContainsKey(ColumnNames.DataCad_csup) Then
                         Return _clause.JoinConditions(ColumnNames.DataCad_csup)
                     Else
-                        Dim join As Talledex.UAU.DAL.JoinCondition = New Talledex.UAU.DAL.JoinCondition(ColumnNames.DataCad_csup, Parameters.DataCad_csup, "", Talledex.UAU.DAL.WhereParameter.Operand.EQ, False, Nothing, "CategoriaStatusUnidadePer")
+                        Dim join As Talledex.UAU.DAL.JoinCondition = New Talledex.UAU.DAL.JoinCondition(ColumnNames.DataCad_csup, Parameters.DataCad_csup, "", Talledex.UAU.DAL.WhereParameter.Operand.Equal, False, Nothing, "CategoriaStatusUnidadePer")
                         _clause.AddJoinCondition(join)
                         Return join
                     End If
@@ -886,7 +886,7 @@ Public MustInherit Class _CategoriaStatusUnidadePer
             If _joinparameter.JoinConditions.ContainsKey(colParameter) Then
                 joincondition = _joinparameter.JoinConditions(colParameter)
             Else
-                joincondition = New Talledex.UAU.DAL.JoinCondition(colParameter, ColumnParameter, "", Talledex.UAU.DAL.WhereParameter.Operand.EQ, False, Nothing, Nothing)
+                joincondition = New Talledex.UAU.DAL.JoinCondition(colParameter, ColumnParameter, "", Talledex.UAU.DAL.WhereParameter.Operand.Equal, False, Nothing, Nothing)
                 _joinparameter.AddJoinCondition(joincondition)
             End If
 

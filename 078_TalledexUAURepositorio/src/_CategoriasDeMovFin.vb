@@ -265,7 +265,7 @@ Public MustInherit Class _CategoriasDeMovFin
             ''' </summary>
             Public ReadOnly Property Codigo_cmf() As WhereParameter
                 Get
-                    Dim where As WhereParameter = New WhereParameter(ColumnNames.Codigo_cmf, Parameters.Codigo_cmf, WhereParameter.Operand.EqualsOperand)
+                    Dim where As WhereParameter = New WhereParameter(ColumnNames.Codigo_cmf, Parameters.Codigo_cmf, WhereParameter.Operand.Equal)
                     Me._clause._entity.Query.AddWhereParemeter(_clause._entity.QuerySource, where)
                     Return where
                 End Get
@@ -273,7 +273,7 @@ Public MustInherit Class _CategoriasDeMovFin
 
             Public ReadOnly Property Desc_cmf() As WhereParameter
                 Get
-                    Dim where As WhereParameter = New WhereParameter(ColumnNames.Desc_cmf, Parameters.Desc_cmf, WhereParameter.Operand.EqualsOperand)
+                    Dim where As WhereParameter = New WhereParameter(ColumnNames.Desc_cmf, Parameters.Desc_cmf, WhereParameter.Operand.Equal)
                     Me._clause._entity.Query.AddWhereParemeter(_clause._entity.QuerySource, where)
                     Return where
                 End Get
@@ -281,7 +281,7 @@ Public MustInherit Class _CategoriasDeMovFin
 
             Public ReadOnly Property AtInat_cmf() As WhereParameter
                 Get
-                    Dim where As WhereParameter = New WhereParameter(ColumnNames.AtInat_cmf, Parameters.AtInat_cmf, WhereParameter.Operand.EqualsOperand)
+                    Dim where As WhereParameter = New WhereParameter(ColumnNames.AtInat_cmf, Parameters.AtInat_cmf, WhereParameter.Operand.Equal)
                     Me._clause._entity.Query.AddWhereParemeter(_clause._entity.QuerySource, where)
                     Return where
                 End Get
@@ -289,7 +289,7 @@ Public MustInherit Class _CategoriasDeMovFin
 
             Public ReadOnly Property Anexos_cmf() As WhereParameter
                 Get
-                    Dim where As WhereParameter = New WhereParameter(ColumnNames.Anexos_cmf, Parameters.Anexos_cmf, WhereParameter.Operand.EqualsOperand)
+                    Dim where As WhereParameter = New WhereParameter(ColumnNames.Anexos_cmf, Parameters.Anexos_cmf, WhereParameter.Operand.Equal)
                     Me._clause._entity.Query.AddWhereParemeter(_clause._entity.QuerySource, where)
                     Return where
                 End Get
@@ -562,7 +562,7 @@ Public MustInherit Class _CategoriasDeMovFin
                     Else
                         ' The last argument ties the condition to this table,
                         ' CategoriasDeMovFin.
-                        where = New JoinCondition(ColumnNames.Codigo_cmf, Parameters.Codigo_cmf, "", WhereParameter.Operand.EqualsOperand, False, Nothing, "CategoriasDeMovFin")
+                        where = New JoinCondition(ColumnNames.Codigo_cmf, Parameters.Codigo_cmf, "", WhereParameter.Operand.Equal, False, Nothing, "CategoriasDeMovFin")
                         Me._clause.AddJoinCondition(where)
                     End If
                     Return where
@@ -576,7 +576,7 @@ Public MustInherit Class _CategoriasDeMovFin
                     If Me._clause.JoinConditions.ContainsKey(ColumnNames.Desc_cmf) Then
                         where = Me._clause.JoinConditions(ColumnNames.Desc_cmf)
                     Else
-                        where = New JoinCondition(ColumnNames.Desc_cmf, Parameters.Desc_cmf, "", WhereParameter.Operand.EqualsOperand, False, Nothing, "CategoriasDeMovFin")
+                        where = New JoinCondition(ColumnNames.Desc_cmf, Parameters.Desc_cmf, "", WhereParameter.Operand.Equal, False, Nothing, "CategoriasDeMovFin")
                         Me._clause.AddJoinCondition(where)
                     End If
                     Return where
@@ -590,7 +590,7 @@ Public MustInherit Class _CategoriasDeMovFin
                     If Me._clause.JoinConditions.ContainsKey(ColumnNames.AtInat_cmf) Then
                         where = Me._clause.JoinConditions(ColumnNames.AtInat_cmf)
                     Else
-                        where = New JoinCondition(ColumnNames.AtInat_cmf, Parameters.AtInat_cmf, "", WhereParameter.Operand.EqualsOperand, False, Nothing, "CategoriasDeMovFin")
+                        where = New JoinCondition(ColumnNames.AtInat_cmf, Parameters.AtInat_cmf, "", WhereParameter.Operand.Equal, False, Nothing, "CategoriasDeMovFin")
                         Me._clause.AddJoinCondition(where)
                     End If
                     Return where
@@ -604,7 +604,7 @@ Public MustInherit Class _CategoriasDeMovFin
                     If Me._clause.JoinConditions.ContainsKey(ColumnNames.Anexos_cmf) Then
                         where = Me._clause.JoinConditions(ColumnNames.Anexos_cmf)
                     Else
-                        where = New JoinCondition(ColumnNames.Anexos_cmf, Parameters.Anexos_cmf, "", WhereParameter.Operand.EqualsOperand, False, Nothing, "CategoriasDeMovFin")
+                        where = New JoinCondition(ColumnNames.Anexos_cmf, Parameters.Anexos_cmf, "", WhereParameter.Operand.Equal, False, Nothing, "CategoriasDeMovFin")
                         Me._clause.AddJoinCondition(where)
                     End If
                     Return where
@@ -650,7 +650,7 @@ Public MustInherit Class _CategoriasDeMovFin
             If _joinparameter.JoinConditions.ContainsKey(column_name) Then
                 item = _joinparameter.JoinConditions(column_name)
             Else
-                item = New JoinCondition(column_name, ColumnParameter, "", WhereParameter.Operand.EqualsOperand, False, Nothing, Nothing)
+                item = New JoinCondition(column_name, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
                 _joinparameter.AddJoinCondition(item)
             End If
 

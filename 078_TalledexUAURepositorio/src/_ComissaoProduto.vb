@@ -202,7 +202,7 @@ Public MustInherit Class _ComissaoProduto
 			''' </summary>
 			Public ReadOnly Property NumCom_cpr() As WhereParameter
 				Get
-					Dim where As WhereParameter = New WhereParameter(ColumnNames.NumCom_cpr, Parameters.NumCom_cpr, WhereParameter.Operand.E)
+					Dim where As WhereParameter = New WhereParameter(ColumnNames.NumCom_cpr, Parameters.NumCom_cpr, WhereParameter.Operand.Equal)
 					Me._clause._entity.Query.AddWhereParemeter(_clause._entity.QuerySource, where)
 					Return where
 				End Get
@@ -210,7 +210,7 @@ Public MustInherit Class _ComissaoProduto
 
 			Public ReadOnly Property NumProd_cpr() As WhereParameter
 				Get
-					Dim where As WhereParameter = New WhereParameter(ColumnNames.NumProd_cpr, Parameters.NumProd_cpr, WhereParameter.Operand.E)
+					Dim where As WhereParameter = New WhereParameter(ColumnNames.NumProd_cpr, Parameters.NumProd_cpr, WhereParameter.Operand.Equal)
 					Me._clause._entity.Query.AddWhereParemeter(_clause._entity.QuerySource, where)
 					Return where
 				End Get
@@ -218,7 +218,7 @@ Public MustInherit Class _ComissaoProduto
 
 			Public ReadOnly Property DataCad_cpr() As WhereParameter
 				Get
-					Dim where As WhereParameter = New WhereParameter(ColumnNames.DataCad_cpr, Parameters.DataCad_cpr, WhereParameter.Operand.E)
+					Dim where As WhereParameter = New WhereParameter(ColumnNames.DataCad_cpr, Parameters.DataCad_cpr, WhereParameter.Operand.Equal)
 					Me._clause._entity.Query.AddWhereParemeter(_clause._entity.QuerySource, where)
 					Return where
 				End Get
@@ -226,7 +226,7 @@ Public MustInherit Class _ComissaoProduto
 
 			Public ReadOnly Property UsrCad_cpr() As WhereParameter
 				Get
-					Dim where As WhereParameter = New WhereParameter(ColumnNames.UsrCad_cpr, Parameters.UsrCad_cpr, WhereParameter.Operand.E)
+					Dim where As WhereParameter = New WhereParameter(ColumnNames.UsrCad_cpr, Parameters.UsrCad_cpr, WhereParameter.Operand.Equal)
 					Me._clause._entity.Query.AddWhereParemeter(_clause._entity.QuerySource, where)
 					Return where
 				End Get
@@ -764,7 +764,7 @@ Public MustInherit Class _ComissaoProduto
 			If Me._joinparameter.JoinConditions.ContainsKey(ParameterName) Then
 				_JoinCondition = Me._joinparameter.JoinConditions.Item(ParameterName)
 			Else
-				_JoinCondition = New JoinCondition(ParameterName, ColumnParameter, "", WhereParameter.Operand.E, False, Nothing, Nothing)
+				_JoinCondition = New JoinCondition(ParameterName, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
 				Me._joinparameter.AddJoinCondition(_JoinCondition)
 			End If
 			
@@ -826,7 +826,7 @@ Public MustInherit Class _ComissaoProduto
 				If _clause.JoinConditions.ContainsKey("NumCom_cpr") Then
 					JoinCondition = _clause.JoinConditions.Item("NumCom_cpr")
 				Else
-					JoinCondition = New JoinCondition("NumCom_cpr", Parameters.NumCom_cpr, "", WhereParameter.Operand.E, False, Nothing, "ComissaoProduto")
+					JoinCondition = New JoinCondition("NumCom_cpr", Parameters.NumCom_cpr, "", WhereParameter.Operand.Equal, False, Nothing, "ComissaoProduto")
 					_clause.AddJoinCondition(JoinCondition)
 				End If
 				Return JoinCondition
@@ -839,7 +839,7 @@ Public MustInherit Class _ComissaoProduto
 				If _clause.JoinConditions.ContainsKey("NumProd_cpr") Then
 					JoinCondition = _clause.JoinConditions.Item("NumProd_cpr")
 				Else
-					JoinCondition = New JoinCondition("NumProd_cpr", Parameters.NumProd_cpr, "", WhereParameter.Operand.E, False, Nothing, "ComissaoProduto")
+					JoinCondition = New JoinCondition("NumProd_cpr", Parameters.NumProd_cpr, "", WhereParameter.Operand.Equal, False, Nothing, "ComissaoProduto")
 					_clause.AddJoinCondition(JoinCondition)
 				End If
 				Return JoinCondition
@@ -852,7 +852,7 @@ Public MustInherit Class _ComissaoProduto
 				If _clause.JoinConditions.ContainsKey("DataCad_cpr") Then
 					JoinCondition = _clause.JoinConditions.Item("DataCad_cpr")
 				Else
-					JoinCondition = New JoinCondition("DataCad_cpr", Parameters.DataCad_cpr, "", WhereParameter.Operand.E, False, Nothing, "ComissaoProduto")
+					JoinCondition = New JoinCondition("DataCad_cpr", Parameters.DataCad_cpr, "", WhereParameter.Operand.Equal, False, Nothing, "ComissaoProduto")
 					_clause.AddJoinCondition(JoinCondition)
 				End If
 				Return JoinCondition
@@ -865,7 +865,7 @@ Public MustInherit Class _ComissaoProduto
 				If _clause.JoinConditions.ContainsKey("UsrCad_cpr") Then
 					JoinCondition = _clause.JoinConditions.Item("UsrCad_cpr")
 				Else
-					JoinCondition = New JoinCondition("UsrCad_cpr", Parameters.UsrCad_cpr, "", WhereParameter.Operand.E, False, Nothing, "ComissaoProduto")
+					JoinCondition = New JoinCondition("UsrCad_cpr", Parameters.UsrCad_cpr, "", WhereParameter.Operand.Equal, False, Nothing, "ComissaoProduto")
 					_clause.AddJoinCondition(JoinCondition)
 				End If
 				Return JoinCondition

@@ -2955,7 +2955,6 @@ Public MustInherit Class _Composicoes
     ''' COM-exposed copy of ColumnNames. COM clients reach members through an instance, so each
     ''' constant is repeated here as an instance property.
     ''' </summary>
-    <System.Runtime.InteropServices.ClassInterface(System.Runtime.InteropServices.ClassInterfaceType.None)>
     <ComClass()>
     Public Class ComposicoesColumnNames
 

@@ -725,7 +725,6 @@ Public MustInherit Class _ConfigAvaliacaoAtendimento
 	''' The nested ColumnNames constants are not COM visible. COM clients read the same names
 	''' through this class, reached via ColumnNamesCOM.
 	''' </summary>
-	<ClassInterface(ClassInterfaceType.None)> _
 	<ComClass()> _
 	Public Class ConfigAvaliacaoAtendimentoColumnNames
 	

@@ -67,7 +67,6 @@ Partial Public MustInherit Class _ConfigCobrancaAuto
   ''' Classe COM de mapeamento dos nomes das tabelas e das colunas do banco de dados.
   ''' </summary>
   ''' --------------------------------------------------------------------------------
-  <System.Runtime.InteropServices.ClassInterface(System.Runtime.InteropServices.ClassInterfaceType.None)> _
   <Microsoft.VisualBasic.ComClass()> _
   Public Class ConfigCobrancaAutoColumnNames
 

@@ -619,7 +619,6 @@ Public MustInherit Class _ConfigDatasIdxManutenVendaAuto
     ''' or Const members. ColumnNamesCOM hands out one lazily created copy, and its values must
     ''' match ColumnNames.
     ''' </summary>
-    <ClassInterface(ClassInterfaceType.None)> _
     <ComClass()> _
     Public Class ConfigDatasIdxManutenVendaAutoColumnNames
         Public ReadOnly Property Num_cdmv As String

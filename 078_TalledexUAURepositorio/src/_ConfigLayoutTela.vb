@@ -59,7 +59,6 @@ Public MustInherit Class _ConfigLayoutTela
         Public Const UsrConfig_CfgLt As String = "UsrConfig_CfgLt"
     End Class
 
-    <ClassInterface(ClassInterfaceType.None)> _
     <ComClass()> _
     Public Class ConfigLayoutTelaColumnNames
         Public ReadOnly Property Num_CfgLt() As String

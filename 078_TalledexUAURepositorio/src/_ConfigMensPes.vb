@@ -49,7 +49,7 @@ Public MustInherit Class _ConfigMensPes
 	
 			Public ReadOnly Property NumTexto_cmp() As WhereParameter
 				Get
-					Dim where As WhereParameter = New WhereParameter(ColumnNames.NumTexto_cmp, Parameters.NumTexto_cmp, WhereParameter.Operand._Equal)
+					Dim where As WhereParameter = New WhereParameter(ColumnNames.NumTexto_cmp, Parameters.NumTexto_cmp, WhereParameter.Operand.Equal)
 					Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
 					Return where
 				End Get
@@ -57,7 +57,7 @@ Public MustInherit Class _ConfigMensPes
 
 			Public ReadOnly Property FisJur_cmp() As WhereParameter
 				Get
-					Dim where As WhereParameter = New WhereParameter(ColumnNames.FisJur_cmp, Parameters.FisJur_cmp, WhereParameter.Operand._Equal)
+					Dim where As WhereParameter = New WhereParameter(ColumnNames.FisJur_cmp, Parameters.FisJur_cmp, WhereParameter.Operand.Equal)
 					Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
 					Return where
 				End Get
@@ -65,7 +65,7 @@ Public MustInherit Class _ConfigMensPes
 
 			Public ReadOnly Property TipoCli_cmp() As WhereParameter
 				Get
-					Dim where As WhereParameter = New WhereParameter(ColumnNames.TipoCli_cmp, Parameters.TipoCli_cmp, WhereParameter.Operand._Equal)
+					Dim where As WhereParameter = New WhereParameter(ColumnNames.TipoCli_cmp, Parameters.TipoCli_cmp, WhereParameter.Operand.Equal)
 					Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
 					Return where
 				End Get
@@ -73,7 +73,7 @@ Public MustInherit Class _ConfigMensPes
 
 			Public ReadOnly Property Padrao_cmp() As WhereParameter
 				Get
-					Dim where As WhereParameter = New WhereParameter(ColumnNames.Padrao_cmp, Parameters.Padrao_cmp, WhereParameter.Operand._Equal)
+					Dim where As WhereParameter = New WhereParameter(ColumnNames.Padrao_cmp, Parameters.Padrao_cmp, WhereParameter.Operand.Equal)
 					Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
 					Return where
 				End Get
@@ -81,7 +81,7 @@ Public MustInherit Class _ConfigMensPes
 
 			Public ReadOnly Property TextoCont_cmp() As WhereParameter
 				Get
-					Dim where As WhereParameter = New WhereParameter(ColumnNames.TextoCont_cmp, Parameters.TextoCont_cmp, WhereParameter.Operand._Equal)
+					Dim where As WhereParameter = New WhereParameter(ColumnNames.TextoCont_cmp, Parameters.TextoCont_cmp, WhereParameter.Operand.Equal)
 					Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
 					Return where
 				End Get
@@ -827,7 +827,7 @@ Public MustInherit Class _ConfigMensPes
 
                 retorno = Me._joinparameter.JoinConditions(nick)
             Else
-                retorno = New JoinCondition(nick, ColumnParameter,"", WhereParameter.Operand._Equal, False, Nothing, Nothing)
+                retorno = New JoinCondition(nick, ColumnParameter,"", WhereParameter.Operand.Equal, False, Nothing, Nothing)
 
                 Me._joinparameter.AddJoinCondition(retorno )
             End If
@@ -896,7 +896,7 @@ Public MustInherit Class _ConfigMensPes
 						If _clause.JoinConditions.ContainsKey(ColumnNames.NumTexto_cmp) then
 							Return  _clause.JoinConditions(ColumnNames.NumTexto_cmp )
 						Else
-							Dim where As JoinCondition = New JoinCondition(ColumnNames.NumTexto_cmp, Parameters.NumTexto_cmp,"",WhereParameter.Operand._Equal,False, Nothing, "ConfigMensPes")
+							Dim where As JoinCondition = New JoinCondition(ColumnNames.NumTexto_cmp, Parameters.NumTexto_cmp,"",WhereParameter.Operand.Equal,False, Nothing, "ConfigMensPes")
 							Me._clause.AddJoinCondition(where )
 							Return where
 						End If
@@ -909,7 +909,7 @@ Public MustInherit Class _ConfigMensPes
 						If _clause.JoinConditions.ContainsKey(ColumnNames.FisJur_cmp) then
 							Return  _clause.JoinConditions(ColumnNames.FisJur_cmp )
 						Else
-							Dim where As JoinCondition = New JoinCondition(ColumnNames.FisJur_cmp, Parameters.FisJur_cmp,"",WhereParameter.Operand._Equal,False, Nothing, "ConfigMensPes")
+							Dim where As JoinCondition = New JoinCondition(ColumnNames.FisJur_cmp, Parameters.FisJur_cmp,"",WhereParameter.Operand.Equal,False, Nothing, "ConfigMensPes")
 							Me._clause.AddJoinCondition(where )
 							Return where
 						End If
@@ -922,7 +922,7 @@ Public MustInherit Class _ConfigMensPes
 						If _clause.JoinConditions.ContainsKey(ColumnNames.TipoCli_cmp) then
 							Return  _clause.JoinConditions(ColumnNames.TipoCli_cmp )
 						Else
-							Dim where As JoinCondition = New JoinCondition(ColumnNames.TipoCli_cmp, Parameters.TipoCli_cmp,"",WhereParameter.Operand._Equal,False, Nothing, "ConfigMensPes")
+							Dim where As JoinCondition = New JoinCondition(ColumnNames.TipoCli_cmp, Parameters.TipoCli_cmp,"",WhereParameter.Operand.Equal,False, Nothing, "ConfigMensPes")
 							Me._clause.AddJoinCondition(where )
 							Return where
 						End If
@@ -935,7 +935,7 @@ Public MustInherit Class _ConfigMensPes
 						If _clause.JoinConditions.ContainsKey(ColumnNames.Padrao_cmp) then
 							Return  _clause.JoinConditions(ColumnNames.Padrao_cmp )
 						Else
-							Dim where As JoinCondition = New JoinCondition(ColumnNames.Padrao_cmp, Parameters.Padrao_cmp,"",WhereParameter.Operand._Equal,False, Nothing, "ConfigMensPes")
+							Dim where As JoinCondition = New JoinCondition(ColumnNames.Padrao_cmp, Parameters.Padrao_cmp,"",WhereParameter.Operand.Equal,False, Nothing, "ConfigMensPes")
 							Me._clause.AddJoinCondition(where )
 							Return where
 						End If
@@ -948,7 +948,7 @@ Public MustInherit Class _ConfigMensPes
 						If _clause.JoinConditions.ContainsKey(ColumnNames.TextoCont_cmp) then
 							Return  _clause.JoinConditions(ColumnNames.TextoCont_cmp )
 						Else
-							Dim where As JoinCondition = New JoinCondition(ColumnNames.TextoCont_cmp, Parameters.TextoCont_cmp,"",WhereParameter.Operand._Equal,False, Nothing, "ConfigMensPes")
+							Dim where As JoinCondition = New JoinCondition(ColumnNames.TextoCont_cmp, Parameters.TextoCont_cmp,"",WhereParameter.Operand.Equal,False, Nothing, "ConfigMensPes")
 							Me._clause.AddJoinCondition(where )
 							Return where
 						End If

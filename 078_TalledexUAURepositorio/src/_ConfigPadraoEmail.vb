@@ -1097,7 +1097,6 @@ Public MustInherit Class _ConfigPadraoEmail
     ''' Its strings must stay identical to the constants in ColumnNames.
     ''' </summary>
     <ComClass()> _
-    <System.Runtime.InteropServices.ClassInterface(System.Runtime.InteropServices.ClassInterfaceType.None)>
     Public Class ConfigPadraoEmailColumnNames 
         
         Public ReadOnly Property Num_cpe() As String

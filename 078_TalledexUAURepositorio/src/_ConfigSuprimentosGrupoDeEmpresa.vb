@@ -71,7 +71,6 @@ Public MustInherit Class _ConfigSuprimentosGrupoDeEmpresa
    ''' Exposes the column names to COM as read-only properties, because the constants in
    ''' ColumnNames are not visible to COM. Each value must match its ColumnNames constant.
    ''' </summary>
-   <System.Runtime.InteropServices.ClassInterface(System.Runtime.InteropServices.ClassInterfaceType.None)> _
    <Microsoft.VisualBasic.ComClass()> _
    Public Class ConfigSuprimentosGrupoDeEmpresaColumnNames
 

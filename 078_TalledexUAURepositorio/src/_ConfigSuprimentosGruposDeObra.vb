@@ -1064,7 +1064,6 @@ Public MustInherit Class _ConfigSuprimentosGruposDeObra
     ''' COM-visible counterpart of ColumnNames. The same names are exposed through instance
     ''' properties, reached via ColumnNamesCOM.
     ''' </summary>
-    <ClassInterface(ClassInterfaceType.None)>
     <Microsoft.VisualBasic.ComClass()>
     Public Class ConfigSuprimentosGruposDeObraColumnNames
 

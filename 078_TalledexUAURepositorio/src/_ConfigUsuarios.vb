@@ -117,7 +117,7 @@ End Class
        ''' </summary>
        Public ReadOnly Property Usuario_cfg() As WhereParameter
            Get
-               Dim where As WhereParameter = New WhereParameter(ColumnNames.Usuario_cfg, Parameters.Usuario_cfg, WhereParameter.Operand.Equal_)    
+               Dim where As WhereParameter = New WhereParameter(ColumnNames.Usuario_cfg, Parameters.Usuario_cfg, WhereParameter.Operand.Equal)    
 		Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
                Return where
            End Get
@@ -125,7 +125,7 @@ End Class
 
        Public ReadOnly Property Configuracao_cfg() As WhereParameter
            Get
-               Dim where As WhereParameter = New WhereParameter(ColumnNames.Configuracao_cfg, Parameters.Configuracao_cfg, WhereParameter.Operand.Equal_)    
+               Dim where As WhereParameter = New WhereParameter(ColumnNames.Configuracao_cfg, Parameters.Configuracao_cfg, WhereParameter.Operand.Equal)    
 		Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
                Return where
            End Get
@@ -133,7 +133,7 @@ End Class
 
        Public ReadOnly Property Valor_cfg() As WhereParameter
            Get
-               Dim where As WhereParameter = New WhereParameter(ColumnNames.Valor_cfg, Parameters.Valor_cfg, WhereParameter.Operand.Equal_)    
+               Dim where As WhereParameter = New WhereParameter(ColumnNames.Valor_cfg, Parameters.Valor_cfg, WhereParameter.Operand.Equal)    
 		Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
                Return where
            End Get
@@ -354,7 +354,7 @@ End Function
                    If Me._clause.JoinConditions.ContainsKey(ColumnNames.Usuario_cfg) Then
                        cn = Me._clause.JoinConditions(ColumnNames.Usuario_cfg)
                    Else
-               cn = new JoinCondition(ColumnNames.Usuario_cfg, Parameters.Usuario_cfg, "",  WhereParameter.Operand.Equal_, False, nothing, "ConfigUsuarios")
+               cn = new JoinCondition(ColumnNames.Usuario_cfg, Parameters.Usuario_cfg, "",  WhereParameter.Operand.Equal, False, nothing, "ConfigUsuarios")
 			    Me._clause.AddJoinCondition(cn)
                    End If
                    Return cn
@@ -368,7 +368,7 @@ End Function
                    If Me._clause.JoinConditions.ContainsKey(ColumnNames.Configuracao_cfg) Then
                        cn = Me._clause.JoinConditions(ColumnNames.Configuracao_cfg)
                    Else
-               cn = new JoinCondition(ColumnNames.Configuracao_cfg, Parameters.Configuracao_cfg, "",  WhereParameter.Operand.Equal_, False, nothing, "ConfigUsuarios")
+               cn = new JoinCondition(ColumnNames.Configuracao_cfg, Parameters.Configuracao_cfg, "",  WhereParameter.Operand.Equal, False, nothing, "ConfigUsuarios")
 			    Me._clause.AddJoinCondition(cn)
                    End If
                    Return cn
@@ -382,7 +382,7 @@ End Function
                    If Me._clause.JoinConditions.ContainsKey(ColumnNames.Valor_cfg) Then
                        cn = Me._clause.JoinConditions(ColumnNames.Valor_cfg)
                    Else
-               cn = new JoinCondition(ColumnNames.Valor_cfg, Parameters.Valor_cfg, "",  WhereParameter.Operand.Equal_, False, nothing, "ConfigUsuarios")
+               cn = new JoinCondition(ColumnNames.Valor_cfg, Parameters.Valor_cfg, "",  WhereParameter.Operand.Equal, False, nothing, "ConfigUsuarios")
 			    Me._clause.AddJoinCondition(cn)
                    End If
                    Return cn

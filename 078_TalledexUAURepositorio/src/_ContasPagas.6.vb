@@ -50,12 +50,11 @@ Partial Public MustInherit Class _ContasPagas
 #Region "ContasPagasColumnNames "
    ''' <summary>
    ''' Exposes the column names to COM clients, which cannot read the shared constants in
-   ''' ColumnNames. ComClass builds the COM interface from the public instance members, and
-   ''' ClassInterfaceType.None leaves that as the only interface exposed. Add new properties at the
+   ''' ColumnNames. ComClass builds the COM interface from the public instance members. Add new
+   ''' properties at the
    ''' end: member order sets the interface layout that early-bound clients compile against, so
    ''' inserting in the middle shifts every later member.
    ''' </summary>
-   <ClassInterface(ClassInterfaceType.None)> _
    <ComClass()> _
    Public Class ContasPagasColumnNames
 

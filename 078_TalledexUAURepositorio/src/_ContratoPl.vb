@@ -315,7 +315,7 @@ Public MustInherit Class _ContratoPl
             ''' </summary>
             Public ReadOnly Property Empresa_ContPl() As WhereParameter
                 Get
-                    Dim where As WhereParameter = New WhereParameter(ColumnNames.Empresa_ContPl, _ContratoPl.Parameters.Empresa_ContPl, WhereParameter.Operand.EqualTo)
+                    Dim where As WhereParameter = New WhereParameter(ColumnNames.Empresa_ContPl, _ContratoPl.Parameters.Empresa_ContPl, WhereParameter.Operand.Equal)
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
                     Return where
                 End Get
@@ -323,7 +323,7 @@ Public MustInherit Class _ContratoPl
 
             Public ReadOnly Property CodCont_ContPl() As WhereParameter
                 Get
-                    Dim where As WhereParameter = New WhereParameter(ColumnNames.CodCont_ContPl, _ContratoPl.Parameters.CodCont_ContPl, WhereParameter.Operand.EqualTo)
+                    Dim where As WhereParameter = New WhereParameter(ColumnNames.CodCont_ContPl, _ContratoPl.Parameters.CodCont_ContPl, WhereParameter.Operand.Equal)
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
                     Return where
                 End Get
@@ -331,7 +331,7 @@ Public MustInherit Class _ContratoPl
 
             Public ReadOnly Property Obra_ContPl() As WhereParameter
                 Get
-                    Dim where As WhereParameter = New WhereParameter(ColumnNames.Obra_ContPl, _ContratoPl.Parameters.Obra_ContPl, WhereParameter.Operand.EqualTo)
+                    Dim where As WhereParameter = New WhereParameter(ColumnNames.Obra_ContPl, _ContratoPl.Parameters.Obra_ContPl, WhereParameter.Operand.Equal)
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
                     Return where
                 End Get
@@ -339,7 +339,7 @@ Public MustInherit Class _ContratoPl
 
             Public ReadOnly Property Ins_ContPl() As WhereParameter
                 Get
-                    Dim where As WhereParameter = New WhereParameter(ColumnNames.Ins_ContPl, _ContratoPl.Parameters.Ins_ContPl, WhereParameter.Operand.EqualTo)
+                    Dim where As WhereParameter = New WhereParameter(ColumnNames.Ins_ContPl, _ContratoPl.Parameters.Ins_ContPl, WhereParameter.Operand.Equal)
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
                     Return where
                 End Get
@@ -347,7 +347,7 @@ Public MustInherit Class _ContratoPl
 
             Public ReadOnly Property Serv_ContPl() As WhereParameter
                 Get
-                    Dim where As WhereParameter = New WhereParameter(ColumnNames.Serv_ContPl, _ContratoPl.Parameters.Serv_ContPl, WhereParameter.Operand.EqualTo)
+                    Dim where As WhereParameter = New WhereParameter(ColumnNames.Serv_ContPl, _ContratoPl.Parameters.Serv_ContPl, WhereParameter.Operand.Equal)
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
                     Return where
                 End Get
@@ -355,7 +355,7 @@ Public MustInherit Class _ContratoPl
 
             Public ReadOnly Property Item_ContPl() As WhereParameter
                 Get
-                    Dim where As WhereParameter = New WhereParameter(ColumnNames.Item_ContPl, _ContratoPl.Parameters.Item_ContPl, WhereParameter.Operand.EqualTo)
+                    Dim where As WhereParameter = New WhereParameter(ColumnNames.Item_ContPl, _ContratoPl.Parameters.Item_ContPl, WhereParameter.Operand.Equal)
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
                     Return where
                 End Get
@@ -363,7 +363,7 @@ Public MustInherit Class _ContratoPl
 
             Public ReadOnly Property Produto_ContPl() As WhereParameter
                 Get
-                    Dim where As WhereParameter = New WhereParameter(ColumnNames.Produto_ContPl, _ContratoPl.Parameters.Produto_ContPl, WhereParameter.Operand.EqualTo)
+                    Dim where As WhereParameter = New WhereParameter(ColumnNames.Produto_ContPl, _ContratoPl.Parameters.Produto_ContPl, WhereParameter.Operand.Equal)
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
                     Return where
                 End Get
@@ -371,7 +371,7 @@ Public MustInherit Class _ContratoPl
 
             Public ReadOnly Property Contrato_ContPl() As WhereParameter
                 Get
-                    Dim where As WhereParameter = New WhereParameter(ColumnNames.Contrato_ContPl, _ContratoPl.Parameters.Contrato_ContPl, WhereParameter.Operand.EqualTo)
+                    Dim where As WhereParameter = New WhereParameter(ColumnNames.Contrato_ContPl, _ContratoPl.Parameters.Contrato_ContPl, WhereParameter.Operand.Equal)
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
                     Return where
                 End Get
@@ -379,7 +379,7 @@ Public MustInherit Class _ContratoPl
 
             Public ReadOnly Property ValorVinc_ContPl() As WhereParameter
                 Get
-                    Dim where As WhereParameter = New WhereParameter(ColumnNames.ValorVinc_ContPl, _ContratoPl.Parameters.ValorVinc_ContPl, WhereParameter.Operand.EqualTo)
+                    Dim where As WhereParameter = New WhereParameter(ColumnNames.ValorVinc_ContPl, _ContratoPl.Parameters.ValorVinc_ContPl, WhereParameter.Operand.Equal)
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
                     Return where
                 End Get
@@ -387,7 +387,7 @@ Public MustInherit Class _ContratoPl
 
             Public ReadOnly Property ValorAprov_ContPl() As WhereParameter
                 Get
-                    Dim where As WhereParameter = New WhereParameter(ColumnNames.ValorAprov_ContPl, _ContratoPl.Parameters.ValorAprov_ContPl, WhereParameter.Operand.EqualTo)
+                    Dim where As WhereParameter = New WhereParameter(ColumnNames.ValorAprov_ContPl, _ContratoPl.Parameters.ValorAprov_ContPl, WhereParameter.Operand.Equal)
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
                     Return where
                 End Get
@@ -814,7 +814,7 @@ Public MustInherit Class _ContratoPl
                 Return Me._joinparameter.JoinConditions(ColumnName)
             End If
 
-            Dim joinc As JoinCondition = New JoinCondition(ColumnName, ColumnParameter, "", WhereParameter.Operand.EqualTo, False, Nothing, Nothing)
+            Dim joinc As JoinCondition = New JoinCondition(ColumnName, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
             Me._joinparameter.AddJoinCondition(joinc)
 
             Return joinc
@@ -935,7 +935,7 @@ Public MustInherit Class _ContratoPl
                     Else
                         ' The last argument is "ContratoPl", the same value the constructor
                         ' assigns to QuerySource.
-                        where = New JoinCondition(ColumnNames.Empresa_ContPl, Parameters.Empresa_ContPl, "", WhereParameter.Operand.EqualTo, False, Nothing, "ContratoPl")
+                        where = New JoinCondition(ColumnNames.Empresa_ContPl, Parameters.Empresa_ContPl, "", WhereParameter.Operand.Equal, False, Nothing, "ContratoPl")
                         _clause.AddJoinCondition(where)
                     End If
 
@@ -950,7 +950,7 @@ Public MustInherit Class _ContratoPl
                     If _clause.JoinConditions.ContainsKey("CodCont_ContPl") Then
                         where = _clause.JoinConditions("CodCont_ContPl")
                     Else
-                        where = New JoinCondition(ColumnNames.CodCont_ContPl, Parameters.CodCont_ContPl, "", WhereParameter.Operand.EqualTo, False, Nothing, "ContratoPl")
+                        where = New JoinCondition(ColumnNames.CodCont_ContPl, Parameters.CodCont_ContPl, "", WhereParameter.Operand.Equal, False, Nothing, "ContratoPl")
                         _clause.AddJoinCondition(where)
                     End If
 
@@ -965,7 +965,7 @@ Public MustInherit Class _ContratoPl
                     If _clause.JoinConditions.ContainsKey("Obra_ContPl") Then
                         where = _clause.JoinConditions("Obra_ContPl")
                     Else
-                        where = New JoinCondition(ColumnNames.Obra_ContPl, Parameters.Obra_ContPl, "", WhereParameter.Operand.EqualTo, False, Nothing, "ContratoPl")
+                        where = New JoinCondition(ColumnNames.Obra_ContPl, Parameters.Obra_ContPl, "", WhereParameter.Operand.Equal, False, Nothing, "ContratoPl")
                         _clause.AddJoinCondition(where)
                     End If
 
@@ -980,7 +980,7 @@ Public MustInherit Class _ContratoPl
                     If _clause.JoinConditions.ContainsKey("Ins_ContPl") Then
                         where = _clause.JoinConditions("Ins_ContPl")
                     Else
-                        where = New JoinCondition(ColumnNames.Ins_ContPl, Parameters.Ins_ContPl, "", WhereParameter.Operand.EqualTo, False, Nothing, "ContratoPl")
+                        where = New JoinCondition(ColumnNames.Ins_ContPl, Parameters.Ins_ContPl, "", WhereParameter.Operand.Equal, False, Nothing, "ContratoPl")
                         _clause.AddJoinCondition(where)
                     End If
 
@@ -995,7 +995,7 @@ Public MustInherit Class _ContratoPl
                     If _clause.JoinConditions.ContainsKey("Serv_ContPl") Then
                         where = _clause.JoinConditions("Serv_ContPl")
                     Else
-                        where = New JoinCondition(ColumnNames.Serv_ContPl, Parameters.Serv_ContPl, "", WhereParameter.Operand.EqualTo, False, Nothing, "ContratoPl")
+                        where = New JoinCondition(ColumnNames.Serv_ContPl, Parameters.Serv_ContPl, "", WhereParameter.Operand.Equal, False, Nothing, "ContratoPl")
                         _clause.AddJoinCondition(where)
                     End If
 
@@ -1010,7 +1010,7 @@ Public MustInherit Class _ContratoPl
                     If _clause.JoinConditions.ContainsKey("Item_ContPl") Then
                         where = _clause.JoinConditions("Item_ContPl")
                     Else
-                        where = New JoinCondition(ColumnNames.Item_ContPl, Parameters.Item_ContPl, "", WhereParameter.Operand.EqualTo, False, Nothing, "ContratoPl")
+                        where = New JoinCondition(ColumnNames.Item_ContPl, Parameters.Item_ContPl, "", WhereParameter.Operand.Equal, False, Nothing, "ContratoPl")
                         _clause.AddJoinCondition(where)
                     End If
 
@@ -1025,7 +1025,7 @@ Public MustInherit Class _ContratoPl
                     If _clause.JoinConditions.ContainsKey("Produto_ContPl") Then
                         where = _clause.JoinConditions("Produto_ContPl")
                     Else
-                        where = New JoinCondition(ColumnNames.Produto_ContPl, Parameters.Produto_ContPl, "", WhereParameter.Operand.EqualTo, False, Nothing, "ContratoPl")
+                        where = New JoinCondition(ColumnNames.Produto_ContPl, Parameters.Produto_ContPl, "", WhereParameter.Operand.Equal, False, Nothing, "ContratoPl")
                         _clause.AddJoinCondition(where)
                     End If
 
@@ -1040,7 +1040,7 @@ Public MustInherit Class _ContratoPl
                     If _clause.JoinConditions.ContainsKey("Contrato_ContPl") Then
                         where = _clause.JoinConditions("Contrato_ContPl")
                     Else
-                        where = New JoinCondition(ColumnNames.Contrato_ContPl, Parameters.Contrato_ContPl, "", WhereParameter.Operand.EqualTo, False, Nothing, "ContratoPl")
+                        where = New JoinCondition(ColumnNames.Contrato_ContPl, Parameters.Contrato_ContPl, "", WhereParameter.Operand.Equal, False, Nothing, "ContratoPl")
                         _clause.AddJoinCondition(where)
                     End If
 
@@ -1055,7 +1055,7 @@ Public MustInherit Class _ContratoPl
                     If _clause.JoinConditions.ContainsKey("ValorVinc_ContPl") Then
                         where = _clause.JoinConditions("ValorVinc_ContPl")
                     Else
-                        where = New JoinCondition(ColumnNames.ValorVinc_ContPl, Parameters.ValorVinc_ContPl, "", WhereParameter.Operand.EqualTo, False, Nothing, "ContratoPl")
+                        where = New JoinCondition(ColumnNames.ValorVinc_ContPl, Parameters.ValorVinc_ContPl, "", WhereParameter.Operand.Equal, False, Nothing, "ContratoPl")
                         _clause.AddJoinCondition(where)
                     End If
 
@@ -1070,7 +1070,7 @@ Public MustInherit Class _ContratoPl
                     If _clause.JoinConditions.ContainsKey("ValorAprov_ContPl") Then
                         where = _clause.JoinConditions("ValorAprov_ContPl")
                     Else
-                        where = New JoinCondition(ColumnNames.ValorAprov_ContPl, Parameters.ValorAprov_ContPl, "", WhereParameter.Operand.EqualTo, False, Nothing, "ContratoPl")
+                        where = New JoinCondition(ColumnNames.ValorAprov_ContPl, Parameters.ValorAprov_ContPl, "", WhereParameter.Operand.Equal, False, Nothing, "ContratoPl")
                         _clause.AddJoinCondition(where)
                     End If
 

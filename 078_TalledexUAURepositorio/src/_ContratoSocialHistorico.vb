@@ -472,7 +472,7 @@ Public MustInherit Class _ContratoSocialHistorico
             ''' </summary>
             Public ReadOnly Property NumHist_csh() As WhereParameter
                 Get
-                    Dim parametro As WhereParameter = New WhereParameter(ColumnNames.NumHist_csh, Parameters.NumHist_csh, WhereParameter.Operand.Equals__)
+                    Dim parametro As WhereParameter = New WhereParameter(ColumnNames.NumHist_csh, Parameters.NumHist_csh, WhereParameter.Operand.Equal)
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, parametro)
                     Return parametro
                 End Get
@@ -480,7 +480,7 @@ Public MustInherit Class _ContratoSocialHistorico
 
             Public ReadOnly Property Empresa_csh() As WhereParameter
                 Get
-                    Dim parametro As WhereParameter = New WhereParameter(ColumnNames.Empresa_csh, Parameters.Empresa_csh, WhereParameter.Operand.Equals__)
+                    Dim parametro As WhereParameter = New WhereParameter(ColumnNames.Empresa_csh, Parameters.Empresa_csh, WhereParameter.Operand.Equal)
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, parametro)
                     Return parametro
                 End Get
@@ -488,7 +488,7 @@ Public MustInherit Class _ContratoSocialHistorico
 
             Public ReadOnly Property Descricao_csh() As WhereParameter
                 Get
-                    Dim parametro As WhereParameter = New WhereParameter(ColumnNames.Descricao_csh, Parameters.Descricao_csh, WhereParameter.Operand.Equals__)
+                    Dim parametro As WhereParameter = New WhereParameter(ColumnNames.Descricao_csh, Parameters.Descricao_csh, WhereParameter.Operand.Equal)
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, parametro)
                     Return parametro
                 End Get
@@ -496,7 +496,7 @@ Public MustInherit Class _ContratoSocialHistorico
 
             Public ReadOnly Property AlteracaoContratual_csh() As WhereParameter
                 Get
-                    Dim parametro As WhereParameter = New WhereParameter(ColumnNames.AlteracaoContratual_csh, Parameters.AlteracaoContratual_csh, WhereParameter.Operand.Equals__)
+                    Dim parametro As WhereParameter = New WhereParameter(ColumnNames.AlteracaoContratual_csh, Parameters.AlteracaoContratual_csh, WhereParameter.Operand.Equal)
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, parametro)
                     Return parametro
                 End Get
@@ -504,7 +504,7 @@ Public MustInherit Class _ContratoSocialHistorico
 
             Public ReadOnly Property DataRegistro_csh() As WhereParameter
                 Get
-                    Dim parametro As WhereParameter = New WhereParameter(ColumnNames.DataRegistro_csh, Parameters.DataRegistro_csh, WhereParameter.Operand.Equals__)
+                    Dim parametro As WhereParameter = New WhereParameter(ColumnNames.DataRegistro_csh, Parameters.DataRegistro_csh, WhereParameter.Operand.Equal)
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, parametro)
                     Return parametro
                 End Get
@@ -512,7 +512,7 @@ Public MustInherit Class _ContratoSocialHistorico
 
             Public ReadOnly Property ValTotalContrato_csh() As WhereParameter
                 Get
-                    Dim parametro As WhereParameter = New WhereParameter(ColumnNames.ValTotalContrato_csh, Parameters.ValTotalContrato_csh, WhereParameter.Operand.Equals__)
+                    Dim parametro As WhereParameter = New WhereParameter(ColumnNames.ValTotalContrato_csh, Parameters.ValTotalContrato_csh, WhereParameter.Operand.Equal)
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, parametro)
                     Return parametro
                 End Get
@@ -520,7 +520,7 @@ Public MustInherit Class _ContratoSocialHistorico
 
             Public ReadOnly Property UsrCad_csh() As WhereParameter
                 Get
-                    Dim parametro As WhereParameter = New WhereParameter(ColumnNames.UsrCad_csh, Parameters.UsrCad_csh, WhereParameter.Operand.Equals__)
+                    Dim parametro As WhereParameter = New WhereParameter(ColumnNames.UsrCad_csh, Parameters.UsrCad_csh, WhereParameter.Operand.Equal)
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, parametro)
                     Return parametro
                 End Get
@@ -528,7 +528,7 @@ Public MustInherit Class _ContratoSocialHistorico
 
             Public ReadOnly Property DataCad_csh() As WhereParameter
                 Get
-                    Dim parametro As WhereParameter = New WhereParameter(ColumnNames.DataCad_csh, Parameters.DataCad_csh, WhereParameter.Operand.Equals__)
+                    Dim parametro As WhereParameter = New WhereParameter(ColumnNames.DataCad_csh, Parameters.DataCad_csh, WhereParameter.Operand.Equal)
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, parametro)
                     Return parametro
                 End Get
@@ -1043,7 +1043,7 @@ Public MustInherit Class _ContratoSocialHistorico
                     If _clause.JoinConditions.ContainsKey(ColumnNames.NumHist_csh) Then
                         condicao = _clause.JoinConditions(ColumnNames.NumHist_csh)
                     Else
-                        condicao = New JoinCondition(ColumnNames.NumHist_csh, Parameters.NumHist_csh, "", WhereParameter.Operand.Equals__, False, Nothing, "ContratoSocialHistorico")
+                        condicao = New JoinCondition(ColumnNames.NumHist_csh, Parameters.NumHist_csh, "", WhereParameter.Operand.Equal, False, Nothing, "ContratoSocialHistorico")
                         _clause.AddJoinCondition(condicao)
                     End If
 
@@ -1057,7 +1057,7 @@ Public MustInherit Class _ContratoSocialHistorico
                     If _clause.JoinConditions.ContainsKey(ColumnNames.Empresa_csh) Then
                         condicao = _clause.JoinConditions(ColumnNames.Empresa_csh)
                     Else
-                        condicao = New JoinCondition(ColumnNames.Empresa_csh, Parameters.Empresa_csh, "", WhereParameter.Operand.Equals__, False, Nothing, "ContratoSocialHistorico")
+                        condicao = New JoinCondition(ColumnNames.Empresa_csh, Parameters.Empresa_csh, "", WhereParameter.Operand.Equal, False, Nothing, "ContratoSocialHistorico")
                         _clause.AddJoinCondition(condicao)
                     End If
 
@@ -1071,7 +1071,7 @@ Public MustInherit Class _ContratoSocialHistorico
                     If _clause.JoinConditions.ContainsKey(ColumnNames.Descricao_csh) Then
                         condicao = _clause.JoinConditions(ColumnNames.Descricao_csh)
                     Else
-                        condicao = New JoinCondition(ColumnNames.Descricao_csh, Parameters.Descricao_csh, "", WhereParameter.Operand.Equals__, False, Nothing, "ContratoSocialHistorico")
+                        condicao = New JoinCondition(ColumnNames.Descricao_csh, Parameters.Descricao_csh, "", WhereParameter.Operand.Equal, False, Nothing, "ContratoSocialHistorico")
                         _clause.AddJoinCondition(condicao)
                     End If
 
@@ -1085,7 +1085,7 @@ Public MustInherit Class _ContratoSocialHistorico
                     If _clause.JoinConditions.ContainsKey(ColumnNames.AlteracaoContratual_csh) Then
                         condicao = _clause.JoinConditions(ColumnNames.AlteracaoContratual_csh)
                     Else
-                        condicao = New JoinCondition(ColumnNames.AlteracaoContratual_csh, Parameters.AlteracaoContratual_csh, "", WhereParameter.Operand.Equals__, False, Nothing, "ContratoSocialHistorico")
+                        condicao = New JoinCondition(ColumnNames.AlteracaoContratual_csh, Parameters.AlteracaoContratual_csh, "", WhereParameter.Operand.Equal, False, Nothing, "ContratoSocialHistorico")
                         _clause.AddJoinCondition(condicao)
                     End If
 
@@ -1099,7 +1099,7 @@ Public MustInherit Class _ContratoSocialHistorico
                     If _clause.JoinConditions.ContainsKey(ColumnNames.DataRegistro_csh) Then
                         condicao = _clause.JoinConditions(ColumnNames.DataRegistro_csh)
                     Else
-                        condicao = New JoinCondition(ColumnNames.DataRegistro_csh, Parameters.DataRegistro_csh, "", WhereParameter.Operand.Equals__, False, Nothing, "ContratoSocialHistorico")
+                        condicao = New JoinCondition(ColumnNames.DataRegistro_csh, Parameters.DataRegistro_csh, "", WhereParameter.Operand.Equal, False, Nothing, "ContratoSocialHistorico")
                         _clause.AddJoinCondition(condicao)
                     End If
 
@@ -1113,7 +1113,7 @@ Public MustInherit Class _ContratoSocialHistorico
                     If _clause.JoinConditions.ContainsKey(ColumnNames.ValTotalContrato_csh) Then
                         condicao = _clause.JoinConditions(ColumnNames.ValTotalContrato_csh)
                     Else
-                        condicao = New JoinCondition(ColumnNames.ValTotalContrato_csh, Parameters.ValTotalContrato_csh, "", WhereParameter.Operand.Equals__, False, Nothing, "ContratoSocialHistorico")
+                        condicao = New JoinCondition(ColumnNames.ValTotalContrato_csh, Parameters.ValTotalContrato_csh, "", WhereParameter.Operand.Equal, False, Nothing, "ContratoSocialHistorico")
                         _clause.AddJoinCondition(condicao)
                     End If
 
@@ -1127,7 +1127,7 @@ Public MustInherit Class _ContratoSocialHistorico
                     If _clause.JoinConditions.ContainsKey(ColumnNames.UsrCad_csh) Then
                         condicao = _clause.JoinConditions(ColumnNames.UsrCad_csh)
                     Else
-                        condicao = New JoinCondition(ColumnNames.UsrCad_csh, Parameters.UsrCad_csh, "", WhereParameter.Operand.Equals__, False, Nothing, "ContratoSocialHistorico")
+                        condicao = New JoinCondition(ColumnNames.UsrCad_csh, Parameters.UsrCad_csh, "", WhereParameter.Operand.Equal, False, Nothing, "ContratoSocialHistorico")
                         _clause.AddJoinCondition(condicao)
                     End If
 
@@ -1141,7 +1141,7 @@ Public MustInherit Class _ContratoSocialHistorico
                     If _clause.JoinConditions.ContainsKey(ColumnNames.DataCad_csh) Then
                         condicao = _clause.JoinConditions(ColumnNames.DataCad_csh)
                     Else
-                        condicao = New JoinCondition(ColumnNames.DataCad_csh, Parameters.DataCad_csh, "", WhereParameter.Operand.Equals__, False, Nothing, "ContratoSocialHistorico")
+                        condicao = New JoinCondition(ColumnNames.DataCad_csh, Parameters.DataCad_csh, "", WhereParameter.Operand.Equal, False, Nothing, "ContratoSocialHistorico")
                         _clause.AddJoinCondition(condicao)
                     End If
 

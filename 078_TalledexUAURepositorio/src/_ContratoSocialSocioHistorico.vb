@@ -1697,7 +1697,6 @@ End Class
  ''' <summary>
  ''' Holds the Column Names of the Table for COM clients.
  ''' </summary>
- <ClassInterface(ClassInterfaceType.None)> _
  <ComClass()> _
  Public Class ContratoSocialSocioHistoricoColumnNames
 

@@ -656,7 +656,6 @@ Public MustInherit Class _CorEquipamento : Inherits SqlClientEntity
     ''' COM-visible counterpart of ColumnNames, which is hidden from COM. It exposes the same
     ''' constants as properties.
     ''' </summary>
-    <ClassInterface(ClassInterfaceType.None)>
     <ComClass()>
     Public Class CorEquipamentoColumnNames
 

@@ -621,7 +621,6 @@ Public Const Hor As String = "Hor"
 Public Const LibLic As String = "LibLic"
 End Class
 <Microsoft.VisualBasic.ComClass()> _
-<System.Runtime.InteropServices.ClassInterface(System.Runtime.InteropServices.ClassInterfaceType.None)> _
 Public Class CtrlicColumnNames 
 
 Public ReadOnly Property Term() As String

@@ -779,7 +779,7 @@ Public MustInherit Class _CustasProprietarioDesconto
 	
 				Public ReadOnly Property EmpresaCpd_cpds() As WhereParameter
 					Get
-						Dim where As WhereParameter = New WhereParameter(ColumnNames.EmpresaCpd_cpds, Parameters.EmpresaCpd_cpds, WhereParameter.Operand.Equal_)
+						Dim where As WhereParameter = New WhereParameter(ColumnNames.EmpresaCpd_cpds, Parameters.EmpresaCpd_cpds, WhereParameter.Operand.Equal)
 						Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
 						Return where
 					End Get
@@ -787,7 +787,7 @@ Public MustInherit Class _CustasProprietarioDesconto
 
 				Public ReadOnly Property ProdCpd_cpds() As WhereParameter
 					Get
-						Dim where As WhereParameter = New WhereParameter(ColumnNames.ProdCpd_cpds, Parameters.ProdCpd_cpds, WhereParameter.Operand.Equal_)
+						Dim where As WhereParameter = New WhereParameter(ColumnNames.ProdCpd_cpds, Parameters.ProdCpd_cpds, WhereParameter.Operand.Equal)
 						Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
 						Return where
 					End Get
@@ -795,7 +795,7 @@ Public MustInherit Class _CustasProprietarioDesconto
 
 				Public ReadOnly Property NumPerCpd_cpds() As WhereParameter
 					Get
-						Dim where As WhereParameter = New WhereParameter(ColumnNames.NumPerCpd_cpds, Parameters.NumPerCpd_cpds, WhereParameter.Operand.Equal_)
+						Dim where As WhereParameter = New WhereParameter(ColumnNames.NumPerCpd_cpds, Parameters.NumPerCpd_cpds, WhereParameter.Operand.Equal)
 						Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
 						Return where
 					End Get
@@ -803,7 +803,7 @@ Public MustInherit Class _CustasProprietarioDesconto
 
 				Public ReadOnly Property CodPesCpd_cpds() As WhereParameter
 					Get
-						Dim where As WhereParameter = New WhereParameter(ColumnNames.CodPesCpd_cpds, Parameters.CodPesCpd_cpds, WhereParameter.Operand.Equal_)
+						Dim where As WhereParameter = New WhereParameter(ColumnNames.CodPesCpd_cpds, Parameters.CodPesCpd_cpds, WhereParameter.Operand.Equal)
 						Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
 						Return where
 					End Get
@@ -811,7 +811,7 @@ Public MustInherit Class _CustasProprietarioDesconto
 
 				Public ReadOnly Property NumCpd_cpds() As WhereParameter
 					Get
-						Dim where As WhereParameter = New WhereParameter(ColumnNames.NumCpd_cpds, Parameters.NumCpd_cpds, WhereParameter.Operand.Equal_)
+						Dim where As WhereParameter = New WhereParameter(ColumnNames.NumCpd_cpds, Parameters.NumCpd_cpds, WhereParameter.Operand.Equal)
 						Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
 						Return where
 					End Get
@@ -819,7 +819,7 @@ Public MustInherit Class _CustasProprietarioDesconto
 
 				Public ReadOnly Property EmpresaDct_cpds() As WhereParameter
 					Get
-						Dim where As WhereParameter = New WhereParameter(ColumnNames.EmpresaDct_cpds, Parameters.EmpresaDct_cpds, WhereParameter.Operand.Equal_)
+						Dim where As WhereParameter = New WhereParameter(ColumnNames.EmpresaDct_cpds, Parameters.EmpresaDct_cpds, WhereParameter.Operand.Equal)
 						Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
 						Return where
 					End Get
@@ -827,7 +827,7 @@ Public MustInherit Class _CustasProprietarioDesconto
 
 				Public ReadOnly Property ObraDct_cpds() As WhereParameter
 					Get
-						Dim where As WhereParameter = New WhereParameter(ColumnNames.ObraDct_cpds, Parameters.ObraDct_cpds, WhereParameter.Operand.Equal_)
+						Dim where As WhereParameter = New WhereParameter(ColumnNames.ObraDct_cpds, Parameters.ObraDct_cpds, WhereParameter.Operand.Equal)
 						Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
 						Return where
 					End Get
@@ -835,7 +835,7 @@ Public MustInherit Class _CustasProprietarioDesconto
 
 				Public ReadOnly Property NumVendDct_cpds() As WhereParameter
 					Get
-						Dim where As WhereParameter = New WhereParameter(ColumnNames.NumVendDct_cpds, Parameters.NumVendDct_cpds, WhereParameter.Operand.Equal_)
+						Dim where As WhereParameter = New WhereParameter(ColumnNames.NumVendDct_cpds, Parameters.NumVendDct_cpds, WhereParameter.Operand.Equal)
 						Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
 						Return where
 					End Get
@@ -843,7 +843,7 @@ Public MustInherit Class _CustasProprietarioDesconto
 
 				Public ReadOnly Property TipoDct_cpds() As WhereParameter
 					Get
-						Dim where As WhereParameter = New WhereParameter(ColumnNames.TipoDct_cpds, Parameters.TipoDct_cpds, WhereParameter.Operand.Equal_)
+						Dim where As WhereParameter = New WhereParameter(ColumnNames.TipoDct_cpds, Parameters.TipoDct_cpds, WhereParameter.Operand.Equal)
 						Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
 						Return where
 					End Get
@@ -851,7 +851,7 @@ Public MustInherit Class _CustasProprietarioDesconto
 
 				Public ReadOnly Property NumParcDct_cpds() As WhereParameter
 					Get
-						Dim where As WhereParameter = New WhereParameter(ColumnNames.NumParcDct_cpds, Parameters.NumParcDct_cpds, WhereParameter.Operand.Equal_)
+						Dim where As WhereParameter = New WhereParameter(ColumnNames.NumParcDct_cpds, Parameters.NumParcDct_cpds, WhereParameter.Operand.Equal)
 						Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
 						Return where
 					End Get
@@ -859,7 +859,7 @@ Public MustInherit Class _CustasProprietarioDesconto
 
 				Public ReadOnly Property NumParcGerDct_cpds() As WhereParameter
 					Get
-						Dim where As WhereParameter = New WhereParameter(ColumnNames.NumParcGerDct_cpds, Parameters.NumParcGerDct_cpds, WhereParameter.Operand.Equal_)
+						Dim where As WhereParameter = New WhereParameter(ColumnNames.NumParcGerDct_cpds, Parameters.NumParcGerDct_cpds, WhereParameter.Operand.Equal)
 						Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
 						Return where
 					End Get
@@ -867,7 +867,7 @@ Public MustInherit Class _CustasProprietarioDesconto
 
 				Public ReadOnly Property NumDct_cpds() As WhereParameter
 					Get
-						Dim where As WhereParameter = New WhereParameter(ColumnNames.NumDct_cpds, Parameters.NumDct_cpds, WhereParameter.Operand.Equal_)
+						Dim where As WhereParameter = New WhereParameter(ColumnNames.NumDct_cpds, Parameters.NumDct_cpds, WhereParameter.Operand.Equal)
 						Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
 						Return where
 					End Get
@@ -1370,7 +1370,7 @@ Public MustInherit Class _CustasProprietarioDesconto
 
 							' The table name is written literally here and must stay equal to
 							' QuerySource, which the constructor sets to the same text.
-							where = New JoinCondition(ColumnNames.EmpresaCpd_cpds, Parameters.EmpresaCpd_cpds, "", WhereParameter.Operand.Equal_, False, Nothing, "CustasProprietarioDesconto")
+							where = New JoinCondition(ColumnNames.EmpresaCpd_cpds, Parameters.EmpresaCpd_cpds, "", WhereParameter.Operand.Equal, False, Nothing, "CustasProprietarioDesconto")
 							_clause.AddJoinCondition(where)							
 											
 						End If
@@ -1390,7 +1390,7 @@ Public MustInherit Class _CustasProprietarioDesconto
 
 						Else
 
-							where = New JoinCondition(ColumnNames.ProdCpd_cpds, Parameters.ProdCpd_cpds, "", WhereParameter.Operand.Equal_, False, Nothing, "CustasProprietarioDesconto")
+							where = New JoinCondition(ColumnNames.ProdCpd_cpds, Parameters.ProdCpd_cpds, "", WhereParameter.Operand.Equal, False, Nothing, "CustasProprietarioDesconto")
 							_clause.AddJoinCondition(where)							
 											
 						End If
@@ -1410,7 +1410,7 @@ Public MustInherit Class _CustasProprietarioDesconto
 
 						Else
 
-							where = New JoinCondition(ColumnNames.NumPerCpd_cpds, Parameters.NumPerCpd_cpds, "", WhereParameter.Operand.Equal_, False, Nothing, "CustasProprietarioDesconto")
+							where = New JoinCondition(ColumnNames.NumPerCpd_cpds, Parameters.NumPerCpd_cpds, "", WhereParameter.Operand.Equal, False, Nothing, "CustasProprietarioDesconto")
 							_clause.AddJoinCondition(where)							
 											
 						End If
@@ -1430,7 +1430,7 @@ Public MustInherit Class _CustasProprietarioDesconto
 
 						Else
 
-							where = New JoinCondition(ColumnNames.CodPesCpd_cpds, Parameters.CodPesCpd_cpds, "", WhereParameter.Operand.Equal_, False, Nothing, "CustasProprietarioDesconto")
+							where = New JoinCondition(ColumnNames.CodPesCpd_cpds, Parameters.CodPesCpd_cpds, "", WhereParameter.Operand.Equal, False, Nothing, "CustasProprietarioDesconto")
 							_clause.AddJoinCondition(where)							
 											
 						End If
@@ -1450,7 +1450,7 @@ Public MustInherit Class _CustasProprietarioDesconto
 
 						Else
 
-							where = New JoinCondition(ColumnNames.NumCpd_cpds, Parameters.NumCpd_cpds, "", WhereParameter.Operand.Equal_, False, Nothing, "CustasProprietarioDesconto")
+							where = New JoinCondition(ColumnNames.NumCpd_cpds, Parameters.NumCpd_cpds, "", WhereParameter.Operand.Equal, False, Nothing, "CustasProprietarioDesconto")
 							_clause.AddJoinCondition(where)							
 											
 						End If
@@ -1470,7 +1470,7 @@ Public MustInherit Class _CustasProprietarioDesconto
 
 						Else
 
-							where = New JoinCondition(ColumnNames.EmpresaDct_cpds, Parameters.EmpresaDct_cpds, "", WhereParameter.Operand.Equal_, False, Nothing, "CustasProprietarioDesconto")
+							where = New JoinCondition(ColumnNames.EmpresaDct_cpds, Parameters.EmpresaDct_cpds, "", WhereParameter.Operand.Equal, False, Nothing, "CustasProprietarioDesconto")
 							_clause.AddJoinCondition(where)							
 											
 						End If
@@ -1490,7 +1490,7 @@ Public MustInherit Class _CustasProprietarioDesconto
 
 						Else
 
-							where = New JoinCondition(ColumnNames.ObraDct_cpds, Parameters.ObraDct_cpds, "", WhereParameter.Operand.Equal_, False, Nothing, "CustasProprietarioDesconto")
+							where = New JoinCondition(ColumnNames.ObraDct_cpds, Parameters.ObraDct_cpds, "", WhereParameter.Operand.Equal, False, Nothing, "CustasProprietarioDesconto")
 							_clause.AddJoinCondition(where)							
 											
 						End If
@@ -1510,7 +1510,7 @@ Public MustInherit Class _CustasProprietarioDesconto
 
 						Else
 
-							where = New JoinCondition(ColumnNames.NumVendDct_cpds, Parameters.NumVendDct_cpds, "", WhereParameter.Operand.Equal_, False, Nothing, "CustasProprietarioDesconto")
+							where = New JoinCondition(ColumnNames.NumVendDct_cpds, Parameters.NumVendDct_cpds, "", WhereParameter.Operand.Equal, False, Nothing, "CustasProprietarioDesconto")
 							_clause.AddJoinCondition(where)							
 											
 						End If
@@ -1530,7 +1530,7 @@ Public MustInherit Class _CustasProprietarioDesconto
 
 						Else
 
-							where = New JoinCondition(ColumnNames.TipoDct_cpds, Parameters.TipoDct_cpds, "", WhereParameter.Operand.Equal_, False, Nothing, "CustasProprietarioDesconto")
+							where = New JoinCondition(ColumnNames.TipoDct_cpds, Parameters.TipoDct_cpds, "", WhereParameter.Operand.Equal, False, Nothing, "CustasProprietarioDesconto")
 							_clause.AddJoinCondition(where)							
 											
 						End If
@@ -1550,7 +1550,7 @@ Public MustInherit Class _CustasProprietarioDesconto
 
 						Else
 
-							where = New JoinCondition(ColumnNames.NumParcDct_cpds, Parameters.NumParcDct_cpds, "", WhereParameter.Operand.Equal_, False, Nothing, "CustasProprietarioDesconto")
+							where = New JoinCondition(ColumnNames.NumParcDct_cpds, Parameters.NumParcDct_cpds, "", WhereParameter.Operand.Equal, False, Nothing, "CustasProprietarioDesconto")
 							_clause.AddJoinCondition(where)							
 											
 						End If
@@ -1570,7 +1570,7 @@ Public MustInherit Class _CustasProprietarioDesconto
 
 						Else
 
-							where = New JoinCondition(ColumnNames.NumParcGerDct_cpds, Parameters.NumParcGerDct_cpds, "", WhereParameter.Operand.Equal_, False, Nothing, "CustasProprietarioDesconto")
+							where = New JoinCondition(ColumnNames.NumParcGerDct_cpds, Parameters.NumParcGerDct_cpds, "", WhereParameter.Operand.Equal, False, Nothing, "CustasProprietarioDesconto")
 							_clause.AddJoinCondition(where)							
 											
 						End If
@@ -1590,7 +1590,7 @@ Public MustInherit Class _CustasProprietarioDesconto
 
 						Else
 
-							where = New JoinCondition(ColumnNames.NumDct_cpds, Parameters.NumDct_cpds, "", WhereParameter.Operand.Equal_, False, Nothing, "CustasProprietarioDesconto")
+							where = New JoinCondition(ColumnNames.NumDct_cpds, Parameters.NumDct_cpds, "", WhereParameter.Operand.Equal, False, Nothing, "CustasProprietarioDesconto")
 							_clause.AddJoinCondition(where)							
 											
 						End If
@@ -1629,7 +1629,7 @@ Public MustInherit Class _CustasProprietarioDesconto
 
 				Else
 
-					where = New JoinCondition(FromTableColumnName, ColumnParameter, "", WhereParameter.Operand.Equal_, False, Nothing, Nothing)
+					where = New JoinCondition(FromTableColumnName, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
 					_joinparameter.AddJoinCondition(where)							
 											
 				End If

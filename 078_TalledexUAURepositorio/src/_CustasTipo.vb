@@ -105,7 +105,6 @@ Public MustInherit Class _CustasTipo
 	''' The COM-visible twin of ColumnNames. Each property must return the same text as the matching
 	''' constant.
 	''' </summary>
-	<ClassInterface(ClassInterfaceType.None)> _
 	<ComClass()> _
 	Public Class CustasTipoColumnNames
 	

@@ -789,7 +789,6 @@ Public MustInherit Class _DeclaracaoEscolar
     ''' This is the COM-exposed copy of the column names. It must return the same strings as
     ''' ColumnNames.
     ''' </summary>
-    <System.Runtime.InteropServices.ClassInterface(System.Runtime.InteropServices.ClassInterfaceType.None)> _
     <Microsoft.VisualBasic.ComClass()> _
     Public Class DeclaracaoEscolarColumnNames
 

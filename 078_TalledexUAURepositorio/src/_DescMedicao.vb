@@ -2040,10 +2040,9 @@ End Class
 
 
     ''' <summary>
-    ''' COM-visible copy of ColumnNames. ClassInterfaceType.None together with ComClass lets the
+    ''' COM-visible copy of ColumnNames. ComClass lets the
     ''' ComClass attribute generate the COM interface.
     ''' </summary>
-    <ClassInterface(ClassInterfaceType.None)> _
     <Microsoft.VisualBasic.ComClass()> _
     Public Class DescMedicaoColumnNames
         Public ReadOnly Property [Empresa_DescM]() As String

@@ -2513,7 +2513,7 @@ Public MustInherit Class _DescontoContrato
             If _joinparameter.JoinConditions.ContainsKey(LeftColumn) Then
                 jcondition = _joinparameter.JoinConditions(LeftColumn)
             Else
-                jcondition = New JoinCondition(LeftColumn, ColumnParameter, "", WhereParameter.Operand.Eq, False, Nothing, Nothing)
+                jcondition = New JoinCondition(LeftColumn, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
                 _joinparameter.AddJoinCondition(jcondition)
             End If
             Return jcondition
@@ -2760,7 +2760,7 @@ Public MustInherit Class _DescontoContrato
                     If _clause.JoinConditions.ContainsKey(ColumnNames.Cod_DescCon) Then
                         where = _clause.JoinConditions(ColumnNames.Cod_DescCon)
                     Else
-                        where = New JoinCondition(ColumnNames.Cod_DescCon, Parameters.Cod_DescCon, "", WhereParameter.Operand.Eq, False, Nothing, "DescontoContrato")
+                        where = New JoinCondition(ColumnNames.Cod_DescCon, Parameters.Cod_DescCon, "", WhereParameter.Operand.Equal, False, Nothing, "DescontoContrato")
                         _clause.AddJoinCondition(where)
                     End If
 
@@ -2775,7 +2775,7 @@ Public MustInherit Class _DescontoContrato
                     If _clause.JoinConditions.ContainsKey(ColumnNames.Descr_DescCon) Then
                         where = _clause.JoinConditions(ColumnNames.Descr_DescCon)
                     Else
-                        where = New JoinCondition(ColumnNames.Descr_DescCon, Parameters.Descr_DescCon, "", WhereParameter.Operand.Eq, False, Nothing, "DescontoContrato")
+                        where = New JoinCondition(ColumnNames.Descr_DescCon, Parameters.Descr_DescCon, "", WhereParameter.Operand.Equal, False, Nothing, "DescontoContrato")
                         _clause.AddJoinCondition(where)
                     End If
 
@@ -2790,7 +2790,7 @@ Public MustInherit Class _DescontoContrato
                     If _clause.JoinConditions.ContainsKey(ColumnNames.AtInat_DescCon) Then
                         where = _clause.JoinConditions(ColumnNames.AtInat_DescCon)
                     Else
-                        where = New JoinCondition(ColumnNames.AtInat_DescCon, Parameters.AtInat_DescCon, "", WhereParameter.Operand.Eq, False, Nothing, "DescontoContrato")
+                        where = New JoinCondition(ColumnNames.AtInat_DescCon, Parameters.AtInat_DescCon, "", WhereParameter.Operand.Equal, False, Nothing, "DescontoContrato")
                         _clause.AddJoinCondition(where)
                     End If
 
@@ -2805,7 +2805,7 @@ Public MustInherit Class _DescontoContrato
                     If _clause.JoinConditions.ContainsKey(ColumnNames.Taxa_DescCon) Then
                         where = _clause.JoinConditions(ColumnNames.Taxa_DescCon)
                     Else
-                        where = New JoinCondition(ColumnNames.Taxa_DescCon, Parameters.Taxa_DescCon, "", WhereParameter.Operand.Eq, False, Nothing, "DescontoContrato")
+                        where = New JoinCondition(ColumnNames.Taxa_DescCon, Parameters.Taxa_DescCon, "", WhereParameter.Operand.Equal, False, Nothing, "DescontoContrato")
                         _clause.AddJoinCondition(where)
                     End If
 
@@ -2820,7 +2820,7 @@ Public MustInherit Class _DescontoContrato
                     If _clause.JoinConditions.ContainsKey(ColumnNames.Venc_DescCon) Then
                         where = _clause.JoinConditions(ColumnNames.Venc_DescCon)
                     Else
-                        where = New JoinCondition(ColumnNames.Venc_DescCon, Parameters.Venc_DescCon, "", WhereParameter.Operand.Eq, False, Nothing, "DescontoContrato")
+                        where = New JoinCondition(ColumnNames.Venc_DescCon, Parameters.Venc_DescCon, "", WhereParameter.Operand.Equal, False, Nothing, "DescontoContrato")
                         _clause.AddJoinCondition(where)
                     End If
 
@@ -2835,7 +2835,7 @@ Public MustInherit Class _DescontoContrato
                     If _clause.JoinConditions.ContainsKey(ColumnNames.ItemProc_DescCon) Then
                         where = _clause.JoinConditions(ColumnNames.ItemProc_DescCon)
                     Else
-                        where = New JoinCondition(ColumnNames.ItemProc_DescCon, Parameters.ItemProc_DescCon, "", WhereParameter.Operand.Eq, False, Nothing, "DescontoContrato")
+                        where = New JoinCondition(ColumnNames.ItemProc_DescCon, Parameters.ItemProc_DescCon, "", WhereParameter.Operand.Equal, False, Nothing, "DescontoContrato")
                         _clause.AddJoinCondition(where)
                     End If
 
@@ -2850,7 +2850,7 @@ Public MustInherit Class _DescontoContrato
                     If _clause.JoinConditions.ContainsKey(ColumnNames.Forn_DescCon) Then
                         where = _clause.JoinConditions(ColumnNames.Forn_DescCon)
                     Else
-                        where = New JoinCondition(ColumnNames.Forn_DescCon, Parameters.Forn_DescCon, "", WhereParameter.Operand.Eq, False, Nothing, "DescontoContrato")
+                        where = New JoinCondition(ColumnNames.Forn_DescCon, Parameters.Forn_DescCon, "", WhereParameter.Operand.Equal, False, Nothing, "DescontoContrato")
                         _clause.AddJoinCondition(where)
                     End If
 
@@ -2865,7 +2865,7 @@ Public MustInherit Class _DescontoContrato
                     If _clause.JoinConditions.ContainsKey(ColumnNames.Cap_DescCon) Then
                         where = _clause.JoinConditions(ColumnNames.Cap_DescCon)
                     Else
-                        where = New JoinCondition(ColumnNames.Cap_DescCon, Parameters.Cap_DescCon, "", WhereParameter.Operand.Eq, False, Nothing, "DescontoContrato")
+                        where = New JoinCondition(ColumnNames.Cap_DescCon, Parameters.Cap_DescCon, "", WhereParameter.Operand.Equal, False, Nothing, "DescontoContrato")
                         _clause.AddJoinCondition(where)
                     End If
 
@@ -2880,7 +2880,7 @@ Public MustInherit Class _DescontoContrato
                     If _clause.JoinConditions.ContainsKey(ColumnNames.DataCad_DescCon) Then
                         where = _clause.JoinConditions(ColumnNames.DataCad_DescCon)
                     Else
-                        where = New JoinCondition(ColumnNames.DataCad_DescCon, Parameters.DataCad_DescCon, "", WhereParameter.Operand.Eq, False, Nothing, "DescontoContrato")
+                        where = New JoinCondition(ColumnNames.DataCad_DescCon, Parameters.DataCad_DescCon, "", WhereParameter.Operand.Equal, False, Nothing, "DescontoContrato")
                         _clause.AddJoinCondition(where)
                     End If
 
@@ -2895,7 +2895,7 @@ Public MustInherit Class _DescontoContrato
                     If _clause.JoinConditions.ContainsKey(ColumnNames.UsrCad_DescCon) Then
                         where = _clause.JoinConditions(ColumnNames.UsrCad_DescCon)
                     Else
-                        where = New JoinCondition(ColumnNames.UsrCad_DescCon, Parameters.UsrCad_DescCon, "", WhereParameter.Operand.Eq, False, Nothing, "DescontoContrato")
+                        where = New JoinCondition(ColumnNames.UsrCad_DescCon, Parameters.UsrCad_DescCon, "", WhereParameter.Operand.Equal, False, Nothing, "DescontoContrato")
                         _clause.AddJoinCondition(where)
                     End If
 
@@ -2910,7 +2910,7 @@ Public MustInherit Class _DescontoContrato
                     If _clause.JoinConditions.ContainsKey(ColumnNames.Tipo_DescCon) Then
                         where = _clause.JoinConditions(ColumnNames.Tipo_DescCon)
                     Else
-                        where = New JoinCondition(ColumnNames.Tipo_DescCon, Parameters.Tipo_DescCon, "", WhereParameter.Operand.Eq, False, Nothing, "DescontoContrato")
+                        where = New JoinCondition(ColumnNames.Tipo_DescCon, Parameters.Tipo_DescCon, "", WhereParameter.Operand.Equal, False, Nothing, "DescontoContrato")
                         _clause.AddJoinCondition(where)
                     End If
 
@@ -2925,7 +2925,7 @@ Public MustInherit Class _DescontoContrato
                     If _clause.JoinConditions.ContainsKey(ColumnNames.CodigoCmf_DescCon) Then
                         where = _clause.JoinConditions(ColumnNames.CodigoCmf_DescCon)
                     Else
-                        where = New JoinCondition(ColumnNames.CodigoCmf_DescCon, Parameters.CodigoCmf_DescCon, "", WhereParameter.Operand.Eq, False, Nothing, "DescontoContrato")
+                        where = New JoinCondition(ColumnNames.CodigoCmf_DescCon, Parameters.CodigoCmf_DescCon, "", WhereParameter.Operand.Equal, False, Nothing, "DescontoContrato")
                         _clause.AddJoinCondition(where)
                     End If
 
@@ -2940,7 +2940,7 @@ Public MustInherit Class _DescontoContrato
                     If _clause.JoinConditions.ContainsKey(ColumnNames.ChqNominal_DescCon) Then
                         where = _clause.JoinConditions(ColumnNames.ChqNominal_DescCon)
                     Else
-                        where = New JoinCondition(ColumnNames.ChqNominal_DescCon, Parameters.ChqNominal_DescCon, "", WhereParameter.Operand.Eq, False, Nothing, "DescontoContrato")
+                        where = New JoinCondition(ColumnNames.ChqNominal_DescCon, Parameters.ChqNominal_DescCon, "", WhereParameter.Operand.Equal, False, Nothing, "DescontoContrato")
                         _clause.AddJoinCondition(where)
                     End If
 
@@ -2955,7 +2955,7 @@ Public MustInherit Class _DescontoContrato
                     If _clause.JoinConditions.ContainsKey(ColumnNames.Valor_DescCon) Then
                         where = _clause.JoinConditions(ColumnNames.Valor_DescCon)
                     Else
-                        where = New JoinCondition(ColumnNames.Valor_DescCon, Parameters.Valor_DescCon, "", WhereParameter.Operand.Eq, False, Nothing, "DescontoContrato")
+                        where = New JoinCondition(ColumnNames.Valor_DescCon, Parameters.Valor_DescCon, "", WhereParameter.Operand.Equal, False, Nothing, "DescontoContrato")
                         _clause.AddJoinCondition(where)
                     End If
 
@@ -2970,7 +2970,7 @@ Public MustInherit Class _DescontoContrato
                     If _clause.JoinConditions.ContainsKey(ColumnNames.TipoPgto_DescCon) Then
                         where = _clause.JoinConditions(ColumnNames.TipoPgto_DescCon)
                     Else
-                        where = New JoinCondition(ColumnNames.TipoPgto_DescCon, Parameters.TipoPgto_DescCon, "", WhereParameter.Operand.Eq, False, Nothing, "DescontoContrato")
+                        where = New JoinCondition(ColumnNames.TipoPgto_DescCon, Parameters.TipoPgto_DescCon, "", WhereParameter.Operand.Equal, False, Nothing, "DescontoContrato")
                         _clause.AddJoinCondition(where)
                     End If
 
@@ -2985,7 +2985,7 @@ Public MustInherit Class _DescontoContrato
                     If _clause.JoinConditions.ContainsKey(ColumnNames.NumImp_DescCon) Then
                         where = _clause.JoinConditions(ColumnNames.NumImp_DescCon)
                     Else
-                        where = New JoinCondition(ColumnNames.NumImp_DescCon, Parameters.NumImp_DescCon, "", WhereParameter.Operand.Eq, False, Nothing, "DescontoContrato")
+                        where = New JoinCondition(ColumnNames.NumImp_DescCon, Parameters.NumImp_DescCon, "", WhereParameter.Operand.Equal, False, Nothing, "DescontoContrato")
                         _clause.AddJoinCondition(where)
                     End If
 
@@ -3000,7 +3000,7 @@ Public MustInherit Class _DescontoContrato
                     If _clause.JoinConditions.ContainsKey(ColumnNames.FornProcPrincipal_DescCon) Then
                         where = _clause.JoinConditions(ColumnNames.FornProcPrincipal_DescCon)
                     Else
-                        where = New JoinCondition(ColumnNames.FornProcPrincipal_DescCon, Parameters.FornProcPrincipal_DescCon, "", WhereParameter.Operand.Eq, False, Nothing, "DescontoContrato")
+                        where = New JoinCondition(ColumnNames.FornProcPrincipal_DescCon, Parameters.FornProcPrincipal_DescCon, "", WhereParameter.Operand.Equal, False, Nothing, "DescontoContrato")
                         _clause.AddJoinCondition(where)
                     End If
 
@@ -3015,7 +3015,7 @@ Public MustInherit Class _DescontoContrato
                     If _clause.JoinConditions.ContainsKey(ColumnNames.HistLanc_DescCon) Then
                         where = _clause.JoinConditions(ColumnNames.HistLanc_DescCon)
                     Else
-                        where = New JoinCondition(ColumnNames.HistLanc_DescCon, Parameters.HistLanc_DescCon, "", WhereParameter.Operand.Eq, False, Nothing, "DescontoContrato")
+                        where = New JoinCondition(ColumnNames.HistLanc_DescCon, Parameters.HistLanc_DescCon, "", WhereParameter.Operand.Equal, False, Nothing, "DescontoContrato")
                         _clause.AddJoinCondition(where)
                     End If
 
@@ -3030,7 +3030,7 @@ Public MustInherit Class _DescontoContrato
                     If _clause.JoinConditions.ContainsKey(ColumnNames.HistLancPago_descCon) Then
                         where = _clause.JoinConditions(ColumnNames.HistLancPago_descCon)
                     Else
-                        where = New JoinCondition(ColumnNames.HistLancPago_descCon, Parameters.HistLancPago_descCon, "", WhereParameter.Operand.Eq, False, Nothing, "DescontoContrato")
+                        where = New JoinCondition(ColumnNames.HistLancPago_descCon, Parameters.HistLancPago_descCon, "", WhereParameter.Operand.Equal, False, Nothing, "DescontoContrato")
                         _clause.AddJoinCondition(where)
                     End If
 
@@ -3045,7 +3045,7 @@ Public MustInherit Class _DescontoContrato
                     If _clause.JoinConditions.ContainsKey(ColumnNames.GeraTributoSobreRetencao_DescCon) Then
                         where = _clause.JoinConditions(ColumnNames.GeraTributoSobreRetencao_DescCon)
                     Else
-                        where = New JoinCondition(ColumnNames.GeraTributoSobreRetencao_DescCon, Parameters.GeraTributoSobreRetencao_DescCon, "", WhereParameter.Operand.Eq, False, Nothing, "DescontoContrato")
+                        where = New JoinCondition(ColumnNames.GeraTributoSobreRetencao_DescCon, Parameters.GeraTributoSobreRetencao_DescCon, "", WhereParameter.Operand.Equal, False, Nothing, "DescontoContrato")
                         _clause.AddJoinCondition(where)
                     End If
 

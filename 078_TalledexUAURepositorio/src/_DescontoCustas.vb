@@ -41,7 +41,7 @@ Public Class WhereClause
 
 		Public ReadOnly Property Empresa_Dct() As WhereParameter
 			Get
-				Dim where As WhereParameter = New WhereParameter(ColumnNames.Empresa_Dct, Parameters.Empresa_Dct, WhereParameter.Operand.Equal_)
+				Dim where As WhereParameter = New WhereParameter(ColumnNames.Empresa_Dct, Parameters.Empresa_Dct, WhereParameter.Operand.Equal)
 				' Reading this property adds another parameter to the query each time; it is never
 				' reused.
 				Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
@@ -51,7 +51,7 @@ Public Class WhereClause
 
 		Public ReadOnly Property Obra_Dct() As WhereParameter
 			Get
-				Dim where As WhereParameter = New WhereParameter(ColumnNames.Obra_Dct, Parameters.Obra_Dct, WhereParameter.Operand.Equal_)
+				Dim where As WhereParameter = New WhereParameter(ColumnNames.Obra_Dct, Parameters.Obra_Dct, WhereParameter.Operand.Equal)
 				Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
 				Return where
 			End Get
@@ -59,7 +59,7 @@ Public Class WhereClause
 
 		Public ReadOnly Property NumVend_Dct() As WhereParameter
 			Get
-				Dim where As WhereParameter = New WhereParameter(ColumnNames.NumVend_Dct, Parameters.NumVend_Dct, WhereParameter.Operand.Equal_)
+				Dim where As WhereParameter = New WhereParameter(ColumnNames.NumVend_Dct, Parameters.NumVend_Dct, WhereParameter.Operand.Equal)
 				Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
 				Return where
 			End Get
@@ -67,7 +67,7 @@ Public Class WhereClause
 
 		Public ReadOnly Property Tipo_Dct() As WhereParameter
 			Get
-				Dim where As WhereParameter = New WhereParameter(ColumnNames.Tipo_Dct, Parameters.Tipo_Dct, WhereParameter.Operand.Equal_)
+				Dim where As WhereParameter = New WhereParameter(ColumnNames.Tipo_Dct, Parameters.Tipo_Dct, WhereParameter.Operand.Equal)
 				Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
 				Return where
 			End Get
@@ -75,7 +75,7 @@ Public Class WhereClause
 
 		Public ReadOnly Property NumParc_Dct() As WhereParameter
 			Get
-				Dim where As WhereParameter = New WhereParameter(ColumnNames.NumParc_Dct, Parameters.NumParc_Dct, WhereParameter.Operand.Equal_)
+				Dim where As WhereParameter = New WhereParameter(ColumnNames.NumParc_Dct, Parameters.NumParc_Dct, WhereParameter.Operand.Equal)
 				Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
 				Return where
 			End Get
@@ -83,7 +83,7 @@ Public Class WhereClause
 
 		Public ReadOnly Property NumParcGer_Dct() As WhereParameter
 			Get
-				Dim where As WhereParameter = New WhereParameter(ColumnNames.NumParcGer_Dct, Parameters.NumParcGer_Dct, WhereParameter.Operand.Equal_)
+				Dim where As WhereParameter = New WhereParameter(ColumnNames.NumParcGer_Dct, Parameters.NumParcGer_Dct, WhereParameter.Operand.Equal)
 				Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
 				Return where
 			End Get
@@ -91,7 +91,7 @@ Public Class WhereClause
 
 		Public ReadOnly Property Num_Dct() As WhereParameter
 			Get
-				Dim where As WhereParameter = New WhereParameter(ColumnNames.Num_Dct, Parameters.Num_Dct, WhereParameter.Operand.Equal_)
+				Dim where As WhereParameter = New WhereParameter(ColumnNames.Num_Dct, Parameters.Num_Dct, WhereParameter.Operand.Equal)
 				Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
 				Return where
 			End Get
@@ -99,7 +99,7 @@ Public Class WhereClause
 
 		Public ReadOnly Property ValCustas_Dct() As WhereParameter
 			Get
-				Dim where As WhereParameter = New WhereParameter(ColumnNames.ValCustas_Dct, Parameters.ValCustas_Dct, WhereParameter.Operand.Equal_)
+				Dim where As WhereParameter = New WhereParameter(ColumnNames.ValCustas_Dct, Parameters.ValCustas_Dct, WhereParameter.Operand.Equal)
 				Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
 				Return where
 			End Get
@@ -107,7 +107,7 @@ Public Class WhereClause
 
 		Public ReadOnly Property UsrCad_Dct() As WhereParameter
 			Get
-				Dim where As WhereParameter = New WhereParameter(ColumnNames.UsrCad_Dct, Parameters.UsrCad_Dct, WhereParameter.Operand.Equal_)
+				Dim where As WhereParameter = New WhereParameter(ColumnNames.UsrCad_Dct, Parameters.UsrCad_Dct, WhereParameter.Operand.Equal)
 				Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
 				Return where
 			End Get
@@ -115,7 +115,7 @@ Public Class WhereClause
 
 		Public ReadOnly Property DataCad_Dct() As WhereParameter
 			Get
-				Dim where As WhereParameter = New WhereParameter(ColumnNames.DataCad_Dct, Parameters.DataCad_Dct, WhereParameter.Operand.Equal_)
+				Dim where As WhereParameter = New WhereParameter(ColumnNames.DataCad_Dct, Parameters.DataCad_Dct, WhereParameter.Operand.Equal)
 				Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
 				Return where
 			End Get
@@ -123,7 +123,7 @@ Public Class WhereClause
 
 		Public ReadOnly Property NumCtp_Dct() As WhereParameter
 			Get
-				Dim where As WhereParameter = New WhereParameter(ColumnNames.NumCtp_Dct, Parameters.NumCtp_Dct, WhereParameter.Operand.Equal_)
+				Dim where As WhereParameter = New WhereParameter(ColumnNames.NumCtp_Dct, Parameters.NumCtp_Dct, WhereParameter.Operand.Equal)
 				Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
 				Return where
 			End Get
@@ -131,7 +131,7 @@ Public Class WhereClause
 
 		Public ReadOnly Property CobrarTxAdm_Dct() As WhereParameter
 			Get
-				Dim where As WhereParameter = New WhereParameter(ColumnNames.CobrarTxAdm_Dct, Parameters.CobrarTxAdm_Dct, WhereParameter.Operand.Equal_)
+				Dim where As WhereParameter = New WhereParameter(ColumnNames.CobrarTxAdm_Dct, Parameters.CobrarTxAdm_Dct, WhereParameter.Operand.Equal)
 				Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
 				Return where
 			End Get
@@ -139,7 +139,7 @@ Public Class WhereClause
 
 		Public ReadOnly Property RepassarLocador_Dct() As WhereParameter
 			Get
-				Dim where As WhereParameter = New WhereParameter(ColumnNames.RepassarLocador_Dct, Parameters.RepassarLocador_Dct, WhereParameter.Operand.Equal_)
+				Dim where As WhereParameter = New WhereParameter(ColumnNames.RepassarLocador_Dct, Parameters.RepassarLocador_Dct, WhereParameter.Operand.Equal)
 				Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
 				Return where
 			End Get
@@ -147,7 +147,7 @@ Public Class WhereClause
 
 		Public ReadOnly Property CobrarCPMF_Dct() As WhereParameter
 			Get
-				Dim where As WhereParameter = New WhereParameter(ColumnNames.CobrarCPMF_Dct, Parameters.CobrarCPMF_Dct, WhereParameter.Operand.Equal_)
+				Dim where As WhereParameter = New WhereParameter(ColumnNames.CobrarCPMF_Dct, Parameters.CobrarCPMF_Dct, WhereParameter.Operand.Equal)
 				Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
 				Return where
 			End Get
@@ -155,7 +155,7 @@ Public Class WhereClause
 
 		Public ReadOnly Property Obs_Dct() As WhereParameter
 			Get
-				Dim where As WhereParameter = New WhereParameter(ColumnNames.Obs_Dct, Parameters.Obs_Dct, WhereParameter.Operand.Equal_)
+				Dim where As WhereParameter = New WhereParameter(ColumnNames.Obs_Dct, Parameters.Obs_Dct, WhereParameter.Operand.Equal)
 				Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
 				Return where
 			End Get
@@ -163,7 +163,7 @@ Public Class WhereClause
 
 		Public ReadOnly Property CapRepasse_dct() As WhereParameter
 			Get
-				Dim where As WhereParameter = New WhereParameter(ColumnNames.CapRepasse_dct, Parameters.CapRepasse_dct, WhereParameter.Operand.Equal_)
+				Dim where As WhereParameter = New WhereParameter(ColumnNames.CapRepasse_dct, Parameters.CapRepasse_dct, WhereParameter.Operand.Equal)
 				Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
 				Return where
 			End Get
@@ -1667,7 +1667,7 @@ Public Class JoinClause
 				If _clause.JoinConditions.ContainsKey(ColumnNames.Empresa_Dct) Then
 					where = _clause.JoinConditions.Item(ColumnNames.Empresa_Dct)
 				Else
-					where = New JoinCondition(ColumnNames.Empresa_Dct, Parameters.Empresa_Dct, "", WhereParameter.Operand.Equal_, False, Nothing, "DescontoCustas")
+					where = New JoinCondition(ColumnNames.Empresa_Dct, Parameters.Empresa_Dct, "", WhereParameter.Operand.Equal, False, Nothing, "DescontoCustas")
 					Me._clause.AddJoinCondition(where)			
 				End If
 				
@@ -1682,7 +1682,7 @@ Public Class JoinClause
 				If _clause.JoinConditions.ContainsKey(ColumnNames.Obra_Dct) Then
 					where = _clause.JoinConditions.Item(ColumnNames.Obra_Dct)
 				Else
-					where = New JoinCondition(ColumnNames.Obra_Dct, Parameters.Obra_Dct, "", WhereParameter.Operand.Equal_, False, Nothing, "DescontoCustas")
+					where = New JoinCondition(ColumnNames.Obra_Dct, Parameters.Obra_Dct, "", WhereParameter.Operand.Equal, False, Nothing, "DescontoCustas")
 					Me._clause.AddJoinCondition(where)			
 				End If
 				
@@ -1697,7 +1697,7 @@ Public Class JoinClause
 				If _clause.JoinConditions.ContainsKey(ColumnNames.NumVend_Dct) Then
 					where = _clause.JoinConditions.Item(ColumnNames.NumVend_Dct)
 				Else
-					where = New JoinCondition(ColumnNames.NumVend_Dct, Parameters.NumVend_Dct, "", WhereParameter.Operand.Equal_, False, Nothing, "DescontoCustas")
+					where = New JoinCondition(ColumnNames.NumVend_Dct, Parameters.NumVend_Dct, "", WhereParameter.Operand.Equal, False, Nothing, "DescontoCustas")
 					Me._clause.AddJoinCondition(where)			
 				End If
 				
@@ -1712,7 +1712,7 @@ Public Class JoinClause
 				If _clause.JoinConditions.ContainsKey(ColumnNames.Tipo_Dct) Then
 					where = _clause.JoinConditions.Item(ColumnNames.Tipo_Dct)
 				Else
-					where = New JoinCondition(ColumnNames.Tipo_Dct, Parameters.Tipo_Dct, "", WhereParameter.Operand.Equal_, False, Nothing, "DescontoCustas")
+					where = New JoinCondition(ColumnNames.Tipo_Dct, Parameters.Tipo_Dct, "", WhereParameter.Operand.Equal, False, Nothing, "DescontoCustas")
 					Me._clause.AddJoinCondition(where)			
 				End If
 				
@@ -1727,7 +1727,7 @@ Public Class JoinClause
 				If _clause.JoinConditions.ContainsKey(ColumnNames.NumParc_Dct) Then
 					where = _clause.JoinConditions.Item(ColumnNames.NumParc_Dct)
 				Else
-					where = New JoinCondition(ColumnNames.NumParc_Dct, Parameters.NumParc_Dct, "", WhereParameter.Operand.Equal_, False, Nothing, "DescontoCustas")
+					where = New JoinCondition(ColumnNames.NumParc_Dct, Parameters.NumParc_Dct, "", WhereParameter.Operand.Equal, False, Nothing, "DescontoCustas")
 					Me._clause.AddJoinCondition(where)			
 				End If
 				
@@ -1742,7 +1742,7 @@ Public Class JoinClause
 				If _clause.JoinConditions.ContainsKey(ColumnNames.NumParcGer_Dct) Then
 					where = _clause.JoinConditions.Item(ColumnNames.NumParcGer_Dct)
 				Else
-					where = New JoinCondition(ColumnNames.NumParcGer_Dct, Parameters.NumParcGer_Dct, "", WhereParameter.Operand.Equal_, False, Nothing, "DescontoCustas")
+					where = New JoinCondition(ColumnNames.NumParcGer_Dct, Parameters.NumParcGer_Dct, "", WhereParameter.Operand.Equal, False, Nothing, "DescontoCustas")
 					Me._clause.AddJoinCondition(where)			
 				End If
 				
@@ -1757,7 +1757,7 @@ Public Class JoinClause
 				If _clause.JoinConditions.ContainsKey(ColumnNames.Num_Dct) Then
 					where = _clause.JoinConditions.Item(ColumnNames.Num_Dct)
 				Else
-					where = New JoinCondition(ColumnNames.Num_Dct, Parameters.Num_Dct, "", WhereParameter.Operand.Equal_, False, Nothing, "DescontoCustas")
+					where = New JoinCondition(ColumnNames.Num_Dct, Parameters.Num_Dct, "", WhereParameter.Operand.Equal, False, Nothing, "DescontoCustas")
 					Me._clause.AddJoinCondition(where)			
 				End If
 				
@@ -1772,7 +1772,7 @@ Public Class JoinClause
 				If _clause.JoinConditions.ContainsKey(ColumnNames.ValCustas_Dct) Then
 					where = _clause.JoinConditions.Item(ColumnNames.ValCustas_Dct)
 				Else
-					where = New JoinCondition(ColumnNames.ValCustas_Dct, Parameters.ValCustas_Dct, "", WhereParameter.Operand.Equal_, False, Nothing, "DescontoCustas")
+					where = New JoinCondition(ColumnNames.ValCustas_Dct, Parameters.ValCustas_Dct, "", WhereParameter.Operand.Equal, False, Nothing, "DescontoCustas")
 					Me._clause.AddJoinCondition(where)			
 				End If
 				
@@ -1787,7 +1787,7 @@ Public Class JoinClause
 				If _clause.JoinConditions.ContainsKey(ColumnNames.UsrCad_Dct) Then
 					where = _clause.JoinConditions.Item(ColumnNames.UsrCad_Dct)
 				Else
-					where = New JoinCondition(ColumnNames.UsrCad_Dct, Parameters.UsrCad_Dct, "", WhereParameter.Operand.Equal_, False, Nothing, "DescontoCustas")
+					where = New JoinCondition(ColumnNames.UsrCad_Dct, Parameters.UsrCad_Dct, "", WhereParameter.Operand.Equal, False, Nothing, "DescontoCustas")
 					Me._clause.AddJoinCondition(where)			
 				End If
 				
@@ -1802,7 +1802,7 @@ Public Class JoinClause
 				If _clause.JoinConditions.ContainsKey(ColumnNames.DataCad_Dct) Then
 					where = _clause.JoinConditions.Item(ColumnNames.DataCad_Dct)
 				Else
-					where = New JoinCondition(ColumnNames.DataCad_Dct, Parameters.DataCad_Dct, "", WhereParameter.Operand.Equal_, False, Nothing, "DescontoCustas")
+					where = New JoinCondition(ColumnNames.DataCad_Dct, Parameters.DataCad_Dct, "", WhereParameter.Operand.Equal, False, Nothing, "DescontoCustas")
 					Me._clause.AddJoinCondition(where)			
 				End If
 				
@@ -1817,7 +1817,7 @@ Public Class JoinClause
 				If _clause.JoinConditions.ContainsKey(ColumnNames.NumCtp_Dct) Then
 					where = _clause.JoinConditions.Item(ColumnNames.NumCtp_Dct)
 				Else
-					where = New JoinCondition(ColumnNames.NumCtp_Dct, Parameters.NumCtp_Dct, "", WhereParameter.Operand.Equal_, False, Nothing, "DescontoCustas")
+					where = New JoinCondition(ColumnNames.NumCtp_Dct, Parameters.NumCtp_Dct, "", WhereParameter.Operand.Equal, False, Nothing, "DescontoCustas")
 					Me._clause.AddJoinCondition(where)			
 				End If
 				
@@ -1832,7 +1832,7 @@ Public Class JoinClause
 				If _clause.JoinConditions.ContainsKey(ColumnNames.CobrarTxAdm_Dct) Then
 					where = _clause.JoinConditions.Item(ColumnNames.CobrarTxAdm_Dct)
 				Else
-					where = New JoinCondition(ColumnNames.CobrarTxAdm_Dct, Parameters.CobrarTxAdm_Dct, "", WhereParameter.Operand.Equal_, False, Nothing, "DescontoCustas")
+					where = New JoinCondition(ColumnNames.CobrarTxAdm_Dct, Parameters.CobrarTxAdm_Dct, "", WhereParameter.Operand.Equal, False, Nothing, "DescontoCustas")
 					Me._clause.AddJoinCondition(where)			
 				End If
 				
@@ -1847,7 +1847,7 @@ Public Class JoinClause
 				If _clause.JoinConditions.ContainsKey(ColumnNames.RepassarLocador_Dct) Then
 					where = _clause.JoinConditions.Item(ColumnNames.RepassarLocador_Dct)
 				Else
-					where = New JoinCondition(ColumnNames.RepassarLocador_Dct, Parameters.RepassarLocador_Dct, "", WhereParameter.Operand.Equal_, False, Nothing, "DescontoCustas")
+					where = New JoinCondition(ColumnNames.RepassarLocador_Dct, Parameters.RepassarLocador_Dct, "", WhereParameter.Operand.Equal, False, Nothing, "DescontoCustas")
 					Me._clause.AddJoinCondition(where)			
 				End If
 				
@@ -1862,7 +1862,7 @@ Public Class JoinClause
 				If _clause.JoinConditions.ContainsKey(ColumnNames.CobrarCPMF_Dct) Then
 					where = _clause.JoinConditions.Item(ColumnNames.CobrarCPMF_Dct)
 				Else
-					where = New JoinCondition(ColumnNames.CobrarCPMF_Dct, Parameters.CobrarCPMF_Dct, "", WhereParameter.Operand.Equal_, False, Nothing, "DescontoCustas")
+					where = New JoinCondition(ColumnNames.CobrarCPMF_Dct, Parameters.CobrarCPMF_Dct, "", WhereParameter.Operand.Equal, False, Nothing, "DescontoCustas")
 					Me._clause.AddJoinCondition(where)			
 				End If
 				
@@ -1877,7 +1877,7 @@ Public Class JoinClause
 				If _clause.JoinConditions.ContainsKey(ColumnNames.Obs_Dct) Then
 					where = _clause.JoinConditions.Item(ColumnNames.Obs_Dct)
 				Else
-					where = New JoinCondition(ColumnNames.Obs_Dct, Parameters.Obs_Dct, "", WhereParameter.Operand.Equal_, False, Nothing, "DescontoCustas")
+					where = New JoinCondition(ColumnNames.Obs_Dct, Parameters.Obs_Dct, "", WhereParameter.Operand.Equal, False, Nothing, "DescontoCustas")
 					Me._clause.AddJoinCondition(where)			
 				End If
 				
@@ -1892,7 +1892,7 @@ Public Class JoinClause
 				If _clause.JoinConditions.ContainsKey(ColumnNames.CapRepasse_dct) Then
 					where = _clause.JoinConditions.Item(ColumnNames.CapRepasse_dct)
 				Else
-					where = New JoinCondition(ColumnNames.CapRepasse_dct, Parameters.CapRepasse_dct, "", WhereParameter.Operand.Equal_, False, Nothing, "DescontoCustas")
+					where = New JoinCondition(ColumnNames.CapRepasse_dct, Parameters.CapRepasse_dct, "", WhereParameter.Operand.Equal, False, Nothing, "DescontoCustas")
 					Me._clause.AddJoinCondition(where)			
 				End If
 				
@@ -1930,7 +1930,7 @@ Public Class JoinClause
 			If _joinparameter.JoinConditions.ContainsKey(stJoinCondition) Then
 				joinCondition = _joinparameter.JoinConditions(stJoinCondition)
 			Else
-				joinCondition = new JoinCondition(stJoinCondition, ColumnParameter, "", WhereParameter.Operand.Equal_, False, Nothing, Nothing)
+				joinCondition = new JoinCondition(stJoinCondition, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
 				_joinparameter.AddJoinCondition(joinCondition)
 			End If
 			Return joinCondition

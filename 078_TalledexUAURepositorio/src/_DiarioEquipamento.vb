@@ -797,7 +797,7 @@ Public MustInherit Class _DiarioEquipamento
 					' Every read of a tear-off property builds a new WhereParameter and adds it to
 					' the entity's query. Reading TearOff.X twice adds two conditions on X. The
 					' cached properties on WhereClause go through here only once per reset.
-					Dim where As WhereParameter = New WhereParameter(ColumnNames.NumPatEqu_DiaEqu, Parameters.NumPatEqu_DiaEqu, WhereParameter.Operand.EqualTo)
+					Dim where As WhereParameter = New WhereParameter(ColumnNames.NumPatEqu_DiaEqu, Parameters.NumPatEqu_DiaEqu, WhereParameter.Operand.Equal)
 					Me._clause._entity.Query.AddWhereParemeter(where)
 					Return where
 				End Get
@@ -805,7 +805,7 @@ Public MustInherit Class _DiarioEquipamento
 
 			Public ReadOnly Property NumSeq_DiaEqu() As WhereParameter
 				Get
-					Dim where As WhereParameter = New WhereParameter(ColumnNames.NumSeq_DiaEqu, Parameters.NumSeq_DiaEqu, WhereParameter.Operand.EqualTo)
+					Dim where As WhereParameter = New WhereParameter(ColumnNames.NumSeq_DiaEqu, Parameters.NumSeq_DiaEqu, WhereParameter.Operand.Equal)
 					Me._clause._entity.Query.AddWhereParemeter(where)
 					Return where
 				End Get
@@ -813,7 +813,7 @@ Public MustInherit Class _DiarioEquipamento
 
 			Public ReadOnly Property DataSaida_DiaEqu() As WhereParameter
 				Get
-					Dim where As WhereParameter = New WhereParameter(ColumnNames.DataSaida_DiaEqu, Parameters.DataSaida_DiaEqu, WhereParameter.Operand.EqualTo)
+					Dim where As WhereParameter = New WhereParameter(ColumnNames.DataSaida_DiaEqu, Parameters.DataSaida_DiaEqu, WhereParameter.Operand.Equal)
 					Me._clause._entity.Query.AddWhereParemeter(where)
 					Return where
 				End Get
@@ -821,7 +821,7 @@ Public MustInherit Class _DiarioEquipamento
 
 			Public ReadOnly Property HorimetroSaida_DiaEqu() As WhereParameter
 				Get
-					Dim where As WhereParameter = New WhereParameter(ColumnNames.HorimetroSaida_DiaEqu, Parameters.HorimetroSaida_DiaEqu, WhereParameter.Operand.EqualTo)
+					Dim where As WhereParameter = New WhereParameter(ColumnNames.HorimetroSaida_DiaEqu, Parameters.HorimetroSaida_DiaEqu, WhereParameter.Operand.Equal)
 					Me._clause._entity.Query.AddWhereParemeter(where)
 					Return where
 				End Get
@@ -829,7 +829,7 @@ Public MustInherit Class _DiarioEquipamento
 
 			Public ReadOnly Property DataRetorno_DiaEqu() As WhereParameter
 				Get
-					Dim where As WhereParameter = New WhereParameter(ColumnNames.DataRetorno_DiaEqu, Parameters.DataRetorno_DiaEqu, WhereParameter.Operand.EqualTo)
+					Dim where As WhereParameter = New WhereParameter(ColumnNames.DataRetorno_DiaEqu, Parameters.DataRetorno_DiaEqu, WhereParameter.Operand.Equal)
 					Me._clause._entity.Query.AddWhereParemeter(where)
 					Return where
 				End Get
@@ -837,7 +837,7 @@ Public MustInherit Class _DiarioEquipamento
 
 			Public ReadOnly Property HorimetroRetorno_DiaEqu() As WhereParameter
 				Get
-					Dim where As WhereParameter = New WhereParameter(ColumnNames.HorimetroRetorno_DiaEqu, Parameters.HorimetroRetorno_DiaEqu, WhereParameter.Operand.EqualTo)
+					Dim where As WhereParameter = New WhereParameter(ColumnNames.HorimetroRetorno_DiaEqu, Parameters.HorimetroRetorno_DiaEqu, WhereParameter.Operand.Equal)
 					Me._clause._entity.Query.AddWhereParemeter(where)
 					Return where
 				End Get
@@ -845,7 +845,7 @@ Public MustInherit Class _DiarioEquipamento
 
 			Public ReadOnly Property Origem_DiaEqu() As WhereParameter
 				Get
-					Dim where As WhereParameter = New WhereParameter(ColumnNames.Origem_DiaEqu, Parameters.Origem_DiaEqu, WhereParameter.Operand.EqualTo)
+					Dim where As WhereParameter = New WhereParameter(ColumnNames.Origem_DiaEqu, Parameters.Origem_DiaEqu, WhereParameter.Operand.Equal)
 					Me._clause._entity.Query.AddWhereParemeter(where)
 					Return where
 				End Get
@@ -853,7 +853,7 @@ Public MustInherit Class _DiarioEquipamento
 
 			Public ReadOnly Property Destino_DiaEqu() As WhereParameter
 				Get
-					Dim where As WhereParameter = New WhereParameter(ColumnNames.Destino_DiaEqu, Parameters.Destino_DiaEqu, WhereParameter.Operand.EqualTo)
+					Dim where As WhereParameter = New WhereParameter(ColumnNames.Destino_DiaEqu, Parameters.Destino_DiaEqu, WhereParameter.Operand.Equal)
 					Me._clause._entity.Query.AddWhereParemeter(where)
 					Return where
 				End Get
@@ -861,7 +861,7 @@ Public MustInherit Class _DiarioEquipamento
 
 			Public ReadOnly Property DescServ_DiaEqu() As WhereParameter
 				Get
-					Dim where As WhereParameter = New WhereParameter(ColumnNames.DescServ_DiaEqu, Parameters.DescServ_DiaEqu, WhereParameter.Operand.EqualTo)
+					Dim where As WhereParameter = New WhereParameter(ColumnNames.DescServ_DiaEqu, Parameters.DescServ_DiaEqu, WhereParameter.Operand.Equal)
 					Me._clause._entity.Query.AddWhereParemeter(where)
 					Return where
 				End Get
@@ -869,7 +869,7 @@ Public MustInherit Class _DiarioEquipamento
 
 			Public ReadOnly Property CodOperador_DiaEqu() As WhereParameter
 				Get
-					Dim where As WhereParameter = New WhereParameter(ColumnNames.CodOperador_DiaEqu, Parameters.CodOperador_DiaEqu, WhereParameter.Operand.EqualTo)
+					Dim where As WhereParameter = New WhereParameter(ColumnNames.CodOperador_DiaEqu, Parameters.CodOperador_DiaEqu, WhereParameter.Operand.Equal)
 					Me._clause._entity.Query.AddWhereParemeter(where)
 					Return where
 				End Get
@@ -877,7 +877,7 @@ Public MustInherit Class _DiarioEquipamento
 
 			Public ReadOnly Property UsrCad_DiaEqu() As WhereParameter
 				Get
-					Dim where As WhereParameter = New WhereParameter(ColumnNames.UsrCad_DiaEqu, Parameters.UsrCad_DiaEqu, WhereParameter.Operand.EqualTo)
+					Dim where As WhereParameter = New WhereParameter(ColumnNames.UsrCad_DiaEqu, Parameters.UsrCad_DiaEqu, WhereParameter.Operand.Equal)
 					Me._clause._entity.Query.AddWhereParemeter(where)
 					Return where
 				End Get
@@ -885,7 +885,7 @@ Public MustInherit Class _DiarioEquipamento
 
 			Public ReadOnly Property DataCad_DiaEqu() As WhereParameter
 				Get
-					Dim where As WhereParameter = New WhereParameter(ColumnNames.DataCad_DiaEqu, Parameters.DataCad_DiaEqu, WhereParameter.Operand.EqualTo)
+					Dim where As WhereParameter = New WhereParameter(ColumnNames.DataCad_DiaEqu, Parameters.DataCad_DiaEqu, WhereParameter.Operand.Equal)
 					Me._clause._entity.Query.AddWhereParemeter(where)
 					Return where
 				End Get
@@ -893,7 +893,7 @@ Public MustInherit Class _DiarioEquipamento
 
 			Public ReadOnly Property UsrAlt_DiaEqu() As WhereParameter
 				Get
-					Dim where As WhereParameter = New WhereParameter(ColumnNames.UsrAlt_DiaEqu, Parameters.UsrAlt_DiaEqu, WhereParameter.Operand.EqualTo)
+					Dim where As WhereParameter = New WhereParameter(ColumnNames.UsrAlt_DiaEqu, Parameters.UsrAlt_DiaEqu, WhereParameter.Operand.Equal)
 					Me._clause._entity.Query.AddWhereParemeter(where)
 					Return where
 				End Get
@@ -901,7 +901,7 @@ Public MustInherit Class _DiarioEquipamento
 
 			Public ReadOnly Property DataAlt_DiaEqu() As WhereParameter
 				Get
-					Dim where As WhereParameter = New WhereParameter(ColumnNames.DataAlt_DiaEqu, Parameters.DataAlt_DiaEqu, WhereParameter.Operand.EqualTo)
+					Dim where As WhereParameter = New WhereParameter(ColumnNames.DataAlt_DiaEqu, Parameters.DataAlt_DiaEqu, WhereParameter.Operand.Equal)
 					Me._clause._entity.Query.AddWhereParemeter(where)
 					Return where
 				End Get
@@ -909,7 +909,7 @@ Public MustInherit Class _DiarioEquipamento
 
 			Public ReadOnly Property AprovDesap_DiaEqu() As WhereParameter
 				Get
-					Dim where As WhereParameter = New WhereParameter(ColumnNames.AprovDesap_DiaEqu, Parameters.AprovDesap_DiaEqu, WhereParameter.Operand.EqualTo)
+					Dim where As WhereParameter = New WhereParameter(ColumnNames.AprovDesap_DiaEqu, Parameters.AprovDesap_DiaEqu, WhereParameter.Operand.Equal)
 					Me._clause._entity.Query.AddWhereParemeter(where)
 					Return where
 				End Get
@@ -917,7 +917,7 @@ Public MustInherit Class _DiarioEquipamento
 
 			Public ReadOnly Property UsrAprov_DiaEqu() As WhereParameter
 				Get
-					Dim where As WhereParameter = New WhereParameter(ColumnNames.UsrAprov_DiaEqu, Parameters.UsrAprov_DiaEqu, WhereParameter.Operand.EqualTo)
+					Dim where As WhereParameter = New WhereParameter(ColumnNames.UsrAprov_DiaEqu, Parameters.UsrAprov_DiaEqu, WhereParameter.Operand.Equal)
 					Me._clause._entity.Query.AddWhereParemeter(where)
 					Return where
 				End Get
@@ -925,7 +925,7 @@ Public MustInherit Class _DiarioEquipamento
 
 			Public ReadOnly Property DataAprov_DiaEqu() As WhereParameter
 				Get
-					Dim where As WhereParameter = New WhereParameter(ColumnNames.DataAprov_DiaEqu, Parameters.DataAprov_DiaEqu, WhereParameter.Operand.EqualTo)
+					Dim where As WhereParameter = New WhereParameter(ColumnNames.DataAprov_DiaEqu, Parameters.DataAprov_DiaEqu, WhereParameter.Operand.Equal)
 					Me._clause._entity.Query.AddWhereParemeter(where)
 					Return where
 				End Get
@@ -933,7 +933,7 @@ Public MustInherit Class _DiarioEquipamento
 
 			Public ReadOnly Property EmpObrLotacao_DiaEqu() As WhereParameter
 				Get
-					Dim where As WhereParameter = New WhereParameter(ColumnNames.EmpObrLotacao_DiaEqu, Parameters.EmpObrLotacao_DiaEqu, WhereParameter.Operand.EqualTo)
+					Dim where As WhereParameter = New WhereParameter(ColumnNames.EmpObrLotacao_DiaEqu, Parameters.EmpObrLotacao_DiaEqu, WhereParameter.Operand.Equal)
 					Me._clause._entity.Query.AddWhereParemeter(where)
 					Return where
 				End Get
@@ -941,7 +941,7 @@ Public MustInherit Class _DiarioEquipamento
 
 			Public ReadOnly Property CodObrLotacao_DiaEqu() As WhereParameter
 				Get
-					Dim where As WhereParameter = New WhereParameter(ColumnNames.CodObrLotacao_DiaEqu, Parameters.CodObrLotacao_DiaEqu, WhereParameter.Operand.EqualTo)
+					Dim where As WhereParameter = New WhereParameter(ColumnNames.CodObrLotacao_DiaEqu, Parameters.CodObrLotacao_DiaEqu, WhereParameter.Operand.Equal)
 					Me._clause._entity.Query.AddWhereParemeter(where)
 					Return where
 				End Get
@@ -2216,7 +2216,7 @@ Public MustInherit Class _DiarioEquipamento
 					If Me._clause.JoinConditions.ContainsKey(ColumnNames.NumPatEqu_DiaEqu) Then
 						Return Me._clause.JoinConditions(ColumnNames.NumPatEqu_DiaEqu)
 					Else
-						Dim where As JoinCondition = New JoinCondition(ColumnNames.NumPatEqu_DiaEqu, Parameters.NumPatEqu_DiaEqu, "", WhereParameter.Operand.EqualTo, False, Nothing, Nothing)
+						Dim where As JoinCondition = New JoinCondition(ColumnNames.NumPatEqu_DiaEqu, Parameters.NumPatEqu_DiaEqu, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
 						Me._clause.AddJoinCondition(where)
 						Return where
 					End If
@@ -2228,7 +2228,7 @@ Public MustInherit Class _DiarioEquipamento
 					If Me._clause.JoinConditions.ContainsKey(ColumnNames.NumSeq_DiaEqu) Then
 						Return Me._clause.JoinConditions(ColumnNames.NumSeq_DiaEqu)
 					Else
-						Dim where As JoinCondition = New JoinCondition(ColumnNames.NumSeq_DiaEqu, Parameters.NumSeq_DiaEqu, "", WhereParameter.Operand.EqualTo, False, Nothing, Nothing)
+						Dim where As JoinCondition = New JoinCondition(ColumnNames.NumSeq_DiaEqu, Parameters.NumSeq_DiaEqu, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
 						Me._clause.AddJoinCondition(where)
 						Return where
 					End If
@@ -2240,7 +2240,7 @@ Public MustInherit Class _DiarioEquipamento
 					If Me._clause.JoinConditions.ContainsKey(ColumnNames.DataSaida_DiaEqu) Then
 						Return Me._clause.JoinConditions(ColumnNames.DataSaida_DiaEqu)
 					Else
-						Dim where As JoinCondition = New JoinCondition(ColumnNames.DataSaida_DiaEqu, Parameters.DataSaida_DiaEqu, "", WhereParameter.Operand.EqualTo, False, Nothing, Nothing)
+						Dim where As JoinCondition = New JoinCondition(ColumnNames.DataSaida_DiaEqu, Parameters.DataSaida_DiaEqu, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
 						Me._clause.AddJoinCondition(where)
 						Return where
 					End If
@@ -2252,7 +2252,7 @@ Public MustInherit Class _DiarioEquipamento
 					If Me._clause.JoinConditions.ContainsKey(ColumnNames.HorimetroSaida_DiaEqu) Then
 						Return Me._clause.JoinConditions(ColumnNames.HorimetroSaida_DiaEqu)
 					Else
-						Dim where As JoinCondition = New JoinCondition(ColumnNames.HorimetroSaida_DiaEqu, Parameters.HorimetroSaida_DiaEqu, "", WhereParameter.Operand.EqualTo, False, Nothing, Nothing)
+						Dim where As JoinCondition = New JoinCondition(ColumnNames.HorimetroSaida_DiaEqu, Parameters.HorimetroSaida_DiaEqu, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
 						Me._clause.AddJoinCondition(where)
 						Return where
 					End If
@@ -2264,7 +2264,7 @@ Public MustInherit Class _DiarioEquipamento
 					If Me._clause.JoinConditions.ContainsKey(ColumnNames.DataRetorno_DiaEqu) Then
 						Return Me._clause.JoinConditions(ColumnNames.DataRetorno_DiaEqu)
 					Else
-						Dim where As JoinCondition = New JoinCondition(ColumnNames.DataRetorno_DiaEqu, Parameters.DataRetorno_DiaEqu, "", WhereParameter.Operand.EqualTo, False, Nothing, Nothing)
+						Dim where As JoinCondition = New JoinCondition(ColumnNames.DataRetorno_DiaEqu, Parameters.DataRetorno_DiaEqu, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
 						Me._clause.AddJoinCondition(where)
 						Return where
 					End If
@@ -2276,7 +2276,7 @@ Public MustInherit Class _DiarioEquipamento
 					If Me._clause.JoinConditions.ContainsKey(ColumnNames.HorimetroRetorno_DiaEqu) Then
 						Return Me._clause.JoinConditions(ColumnNames.HorimetroRetorno_DiaEqu)
 					Else
-						Dim where As JoinCondition = New JoinCondition(ColumnNames.HorimetroRetorno_DiaEqu, Parameters.HorimetroRetorno_DiaEqu, "", WhereParameter.Operand.EqualTo, False, Nothing, Nothing)
+						Dim where As JoinCondition = New JoinCondition(ColumnNames.HorimetroRetorno_DiaEqu, Parameters.HorimetroRetorno_DiaEqu, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
 						Me._clause.AddJoinCondition(where)
 						Return where
 					End If
@@ -2288,7 +2288,7 @@ Public MustInherit Class _DiarioEquipamento
 					If Me._clause.JoinConditions.ContainsKey(ColumnNames.Origem_DiaEqu) Then
 						Return Me._clause.JoinConditions(ColumnNames.Origem_DiaEqu)
 					Else
-						Dim where As JoinCondition = New JoinCondition(ColumnNames.Origem_DiaEqu, Parameters.Origem_DiaEqu, "", WhereParameter.Operand.EqualTo, False, Nothing, Nothing)
+						Dim where As JoinCondition = New JoinCondition(ColumnNames.Origem_DiaEqu, Parameters.Origem_DiaEqu, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
 						Me._clause.AddJoinCondition(where)
 						Return where
 					End If
@@ -2300,7 +2300,7 @@ Public MustInherit Class _DiarioEquipamento
 					If Me._clause.JoinConditions.ContainsKey(ColumnNames.Destino_DiaEqu) Then
 						Return Me._clause.JoinConditions(ColumnNames.Destino_DiaEqu)
 					Else
-						Dim where As JoinCondition = New JoinCondition(ColumnNames.Destino_DiaEqu, Parameters.Destino_DiaEqu, "", WhereParameter.Operand.EqualTo, False, Nothing, Nothing)
+						Dim where As JoinCondition = New JoinCondition(ColumnNames.Destino_DiaEqu, Parameters.Destino_DiaEqu, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
 						Me._clause.AddJoinCondition(where)
 						Return where
 					End If
@@ -2312,7 +2312,7 @@ Public MustInherit Class _DiarioEquipamento
 					If Me._clause.JoinConditions.ContainsKey(ColumnNames.DescServ_DiaEqu) Then
 						Return Me._clause.JoinConditions(ColumnNames.DescServ_DiaEqu)
 					Else
-						Dim where As JoinCondition = New JoinCondition(ColumnNames.DescServ_DiaEqu, Parameters.DescServ_DiaEqu, "", WhereParameter.Operand.EqualTo, False, Nothing, Nothing)
+						Dim where As JoinCondition = New JoinCondition(ColumnNames.DescServ_DiaEqu, Parameters.DescServ_DiaEqu, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
 						Me._clause.AddJoinCondition(where)
 						Return where
 					End If
@@ -2324,7 +2324,7 @@ Public MustInherit Class _DiarioEquipamento
 					If Me._clause.JoinConditions.ContainsKey(ColumnNames.CodOperador_DiaEqu) Then
 						Return Me._clause.JoinConditions(ColumnNames.CodOperador_DiaEqu)
 					Else
-						Dim where As JoinCondition = New JoinCondition(ColumnNames.CodOperador_DiaEqu, Parameters.CodOperador_DiaEqu, "", WhereParameter.Operand.EqualTo, False, Nothing, Nothing)
+						Dim where As JoinCondition = New JoinCondition(ColumnNames.CodOperador_DiaEqu, Parameters.CodOperador_DiaEqu, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
 						Me._clause.AddJoinCondition(where)
 						Return where
 					End If
@@ -2336,7 +2336,7 @@ Public MustInherit Class _DiarioEquipamento
 					If Me._clause.JoinConditions.ContainsKey(ColumnNames.UsrCad_DiaEqu) Then
 						Return Me._clause.JoinConditions(ColumnNames.UsrCad_DiaEqu)
 					Else
-						Dim where As JoinCondition = New JoinCondition(ColumnNames.UsrCad_DiaEqu, Parameters.UsrCad_DiaEqu, "", WhereParameter.Operand.EqualTo, False, Nothing, Nothing)
+						Dim where As JoinCondition = New JoinCondition(ColumnNames.UsrCad_DiaEqu, Parameters.UsrCad_DiaEqu, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
 						Me._clause.AddJoinCondition(where)
 						Return where
 					End If
@@ -2348,7 +2348,7 @@ Public MustInherit Class _DiarioEquipamento
 					If Me._clause.JoinConditions.ContainsKey(ColumnNames.DataCad_DiaEqu) Then
 						Return Me._clause.JoinConditions(ColumnNames.DataCad_DiaEqu)
 					Else
-						Dim where As JoinCondition = New JoinCondition(ColumnNames.DataCad_DiaEqu, Parameters.DataCad_DiaEqu, "", WhereParameter.Operand.EqualTo, False, Nothing, Nothing)
+						Dim where As JoinCondition = New JoinCondition(ColumnNames.DataCad_DiaEqu, Parameters.DataCad_DiaEqu, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
 						Me._clause.AddJoinCondition(where)
 						Return where
 					End If
@@ -2360,7 +2360,7 @@ Public MustInherit Class _DiarioEquipamento
 					If Me._clause.JoinConditions.ContainsKey(ColumnNames.UsrAlt_DiaEqu) Then
 						Return Me._clause.JoinConditions(ColumnNames.UsrAlt_DiaEqu)
 					Else
-						Dim where As JoinCondition = New JoinCondition(ColumnNames.UsrAlt_DiaEqu, Parameters.UsrAlt_DiaEqu, "", WhereParameter.Operand.EqualTo, False, Nothing, Nothing)
+						Dim where As JoinCondition = New JoinCondition(ColumnNames.UsrAlt_DiaEqu, Parameters.UsrAlt_DiaEqu, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
 						Me._clause.AddJoinCondition(where)
 						Return where
 					End If
@@ -2372,7 +2372,7 @@ Public MustInherit Class _DiarioEquipamento
 					If Me._clause.JoinConditions.ContainsKey(ColumnNames.DataAlt_DiaEqu) Then
 						Return Me._clause.JoinConditions(ColumnNames.DataAlt_DiaEqu)
 					Else
-						Dim where As JoinCondition = New JoinCondition(ColumnNames.DataAlt_DiaEqu, Parameters.DataAlt_DiaEqu, "", WhereParameter.Operand.EqualTo, False, Nothing, Nothing)
+						Dim where As JoinCondition = New JoinCondition(ColumnNames.DataAlt_DiaEqu, Parameters.DataAlt_DiaEqu, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
 						Me._clause.AddJoinCondition(where)
 						Return where
 					End If
@@ -2384,7 +2384,7 @@ Public MustInherit Class _DiarioEquipamento
 					If Me._clause.JoinConditions.ContainsKey(ColumnNames.AprovDesap_DiaEqu) Then
 						Return Me._clause.JoinConditions(ColumnNames.AprovDesap_DiaEqu)
 					Else
-						Dim where As JoinCondition = New JoinCondition(ColumnNames.AprovDesap_DiaEqu, Parameters.AprovDesap_DiaEqu, "", WhereParameter.Operand.EqualTo, False, Nothing, Nothing)
+						Dim where As JoinCondition = New JoinCondition(ColumnNames.AprovDesap_DiaEqu, Parameters.AprovDesap_DiaEqu, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
 						Me._clause.AddJoinCondition(where)
 						Return where
 					End If
@@ -2396,7 +2396,7 @@ Public MustInherit Class _DiarioEquipamento
 					If Me._clause.JoinConditions.ContainsKey(ColumnNames.UsrAprov_DiaEqu) Then
 						Return Me._clause.JoinConditions(ColumnNames.UsrAprov_DiaEqu)
 					Else
-						Dim where As JoinCondition = New JoinCondition(ColumnNames.UsrAprov_DiaEqu, Parameters.UsrAprov_DiaEqu, "", WhereParameter.Operand.EqualTo, False, Nothing, Nothing)
+						Dim where As JoinCondition = New JoinCondition(ColumnNames.UsrAprov_DiaEqu, Parameters.UsrAprov_DiaEqu, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
 						Me._clause.AddJoinCondition(where)
 						Return where
 					End If
@@ -2408,7 +2408,7 @@ Public MustInherit Class _DiarioEquipamento
 					If Me._clause.JoinConditions.ContainsKey(ColumnNames.DataAprov_DiaEqu) Then
 						Return Me._clause.JoinConditions(ColumnNames.DataAprov_DiaEqu)
 					Else
-						Dim where As JoinCondition = New JoinCondition(ColumnNames.DataAprov_DiaEqu, Parameters.DataAprov_DiaEqu, "", WhereParameter.Operand.EqualTo, False, Nothing, Nothing)
+						Dim where As JoinCondition = New JoinCondition(ColumnNames.DataAprov_DiaEqu, Parameters.DataAprov_DiaEqu, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
 						Me._clause.AddJoinCondition(where)
 						Return where
 					End If
@@ -2420,7 +2420,7 @@ Public MustInherit Class _DiarioEquipamento
 					If Me._clause.JoinConditions.ContainsKey(ColumnNames.EmpObrLotacao_DiaEqu) Then
 						Return Me._clause.JoinConditions(ColumnNames.EmpObrLotacao_DiaEqu)
 					Else
-						Dim where As JoinCondition = New JoinCondition(ColumnNames.EmpObrLotacao_DiaEqu, Parameters.EmpObrLotacao_DiaEqu, "", WhereParameter.Operand.EqualTo, False, Nothing, Nothing)
+						Dim where As JoinCondition = New JoinCondition(ColumnNames.EmpObrLotacao_DiaEqu, Parameters.EmpObrLotacao_DiaEqu, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
 						Me._clause.AddJoinCondition(where)
 						Return where
 					End If
@@ -2432,7 +2432,7 @@ Public MustInherit Class _DiarioEquipamento
 					If Me._clause.JoinConditions.ContainsKey(ColumnNames.CodObrLotacao_DiaEqu) Then
 						Return Me._clause.JoinConditions(ColumnNames.CodObrLotacao_DiaEqu)
 					Else
-						Dim where As JoinCondition = New JoinCondition(ColumnNames.CodObrLotacao_DiaEqu, Parameters.CodObrLotacao_DiaEqu, "", WhereParameter.Operand.EqualTo, False, Nothing, Nothing)
+						Dim where As JoinCondition = New JoinCondition(ColumnNames.CodObrLotacao_DiaEqu, Parameters.CodObrLotacao_DiaEqu, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
 						Me._clause.AddJoinCondition(where)
 						Return where
 					End If

@@ -1392,7 +1392,6 @@ Public MustInherit Class _DiarioObra
 	''' Some possibilities are:
 	'''	<para>DiarioObra.ColumnNamesCOM().Obra_dob</para>
 	''' </summary>
-       <ClassInterface(ClassInterfaceType.None)>
        <ComClass()>
        Public Class DiarioObraColumnNames
 

@@ -118,7 +118,6 @@ Public MustInherit Class _DistribuicaoLucroGeradaValorProcesso
 	''' instance properties for COM clients.
 	''' </summary>
 	<ComClass()>
-	<System.Runtime.InteropServices.ClassInterface(System.Runtime.InteropServices.ClassInterfaceType.None)> 
 	Public class DistribuicaoLucroGeradaValorProcessoColumnNames
 
 		Public ReadOnly Property Id_dlgvp As String

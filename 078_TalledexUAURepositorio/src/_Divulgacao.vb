@@ -836,7 +836,6 @@ Public MustInherit Class _Divulgacao
     ''' ColumnNames is not visible to COM, so this class exposes the same names as COM-readable
     ''' properties.
     ''' </summary>
-    <System.Runtime.InteropServices.ClassInterface(System.Runtime.InteropServices.ClassInterfaceType.None)> _
     <Microsoft.VisualBasic.ComClass()> _
     public class DivulgacaoColumnNames
     

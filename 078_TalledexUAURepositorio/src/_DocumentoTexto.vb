@@ -550,7 +550,6 @@ Public MustInherit Class _DocumentoTexto
 	''' <summary>
 	''' These properties return the ColumnNames constants, so the two classes cannot drift apart.
 	''' </summary>
-	<System.Runtime.InteropServices.ClassInterface(System.Runtime.InteropServices.ClassInterfaceType.None)> _
 	<Microsoft.VisualBasic.ComClass()> _
 	Public Class DocumentoTextoColumnNames
 

@@ -1217,7 +1217,6 @@ Public MustInherit Class _EmpFiscalICMS
 
 	End Class
 
-    <ClassInterface(ClassInterfaceType.None)> _
     <ComClass()> _
 	Public Class EmpFiscalICMSColumnNames
 

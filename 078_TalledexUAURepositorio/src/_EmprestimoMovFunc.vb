@@ -168,7 +168,7 @@ Public MustInherit Class _EmprestimoMovFunc
         ''' </summary>
         Public ReadOnly Property NumEmprestimo_EmpFunc() As Talledex.UAU.DAL.WhereParameter
             Get
-                Dim where As Talledex.UAU.DAL.WhereParameter = New Talledex.UAU.DAL.WhereParameter(ColumnNames.NumEmprestimo_EmpFunc, Parameters.NumEmprestimo_EmpFunc, Talledex.UAU.DAL.WhereParameter.Operand.ExternalRef)
+                Dim where As Talledex.UAU.DAL.WhereParameter = New Talledex.UAU.DAL.WhereParameter(ColumnNames.NumEmprestimo_EmpFunc, Parameters.NumEmprestimo_EmpFunc, Talledex.UAU.DAL.WhereParameter.Operand.Equal)
                 Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
                 Return where
             End Get
@@ -176,7 +176,7 @@ Public MustInherit Class _EmprestimoMovFunc
 
         Public ReadOnly Property NumCapRH_EmpFunc() As Talledex.UAU.DAL.WhereParameter
             Get
-                Dim where As Talledex.UAU.DAL.WhereParameter = New Talledex.UAU.DAL.WhereParameter(ColumnNames.NumCapRH_EmpFunc, Parameters.NumCapRH_EmpFunc, Talledex.UAU.DAL.WhereParameter.Operand.ExternalRef)
+                Dim where As Talledex.UAU.DAL.WhereParameter = New Talledex.UAU.DAL.WhereParameter(ColumnNames.NumCapRH_EmpFunc, Parameters.NumCapRH_EmpFunc, Talledex.UAU.DAL.WhereParameter.Operand.Equal)
                 Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
                 Return where
             End Get
@@ -184,7 +184,7 @@ Public MustInherit Class _EmprestimoMovFunc
 
         Public ReadOnly Property CodProvDesc_EmpFunc() As Talledex.UAU.DAL.WhereParameter
             Get
-                Dim where As Talledex.UAU.DAL.WhereParameter = New Talledex.UAU.DAL.WhereParameter(ColumnNames.CodProvDesc_EmpFunc, Parameters.CodProvDesc_EmpFunc, Talledex.UAU.DAL.WhereParameter.Operand.ExternalRef)
+                Dim where As Talledex.UAU.DAL.WhereParameter = New Talledex.UAU.DAL.WhereParameter(ColumnNames.CodProvDesc_EmpFunc, Parameters.CodProvDesc_EmpFunc, Talledex.UAU.DAL.WhereParameter.Operand.Equal)
                 Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
                 Return where
             End Get
@@ -192,7 +192,7 @@ Public MustInherit Class _EmprestimoMovFunc
 
         Public ReadOnly Property NumMovF_EmpFunc() As Talledex.UAU.DAL.WhereParameter
             Get
-                Dim where As Talledex.UAU.DAL.WhereParameter = New Talledex.UAU.DAL.WhereParameter(ColumnNames.NumMovF_EmpFunc, Parameters.NumMovF_EmpFunc, Talledex.UAU.DAL.WhereParameter.Operand.ExternalRef)
+                Dim where As Talledex.UAU.DAL.WhereParameter = New Talledex.UAU.DAL.WhereParameter(ColumnNames.NumMovF_EmpFunc, Parameters.NumMovF_EmpFunc, Talledex.UAU.DAL.WhereParameter.Operand.Equal)
                 Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
                 Return where
             End Get
@@ -200,7 +200,7 @@ Public MustInherit Class _EmprestimoMovFunc
 
         Public ReadOnly Property ValorParc_EmpFunc() As Talledex.UAU.DAL.WhereParameter
             Get
-                Dim where As Talledex.UAU.DAL.WhereParameter = New Talledex.UAU.DAL.WhereParameter(ColumnNames.ValorParc_EmpFunc, Parameters.ValorParc_EmpFunc, Talledex.UAU.DAL.WhereParameter.Operand.ExternalRef)
+                Dim where As Talledex.UAU.DAL.WhereParameter = New Talledex.UAU.DAL.WhereParameter(ColumnNames.ValorParc_EmpFunc, Parameters.ValorParc_EmpFunc, Talledex.UAU.DAL.WhereParameter.Operand.Equal)
                 Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
                 Return where
             End Get
@@ -779,7 +779,7 @@ Public MustInherit Class _EmprestimoMovFunc
             If Me._joinparameter.JoinConditions.ContainsKey(fromdatabase) then
                 return 	Me._joinparameter.JoinConditions(fromdatabase)
             Else
-                Dim _joinCondition as    JoinCondition = New JoinCondition(fromdatabase, ColumnParameter, "", Talledex.UAU.DAL.WhereParameter.Operand.ExternalRef, False, Nothing, Nothing)
+                Dim _joinCondition as    JoinCondition = New JoinCondition(fromdatabase, ColumnParameter, "", Talledex.UAU.DAL.WhereParameter.Operand.Equal, False, Nothing, Nothing)
                 Me._joinparameter.AddJoinCondition(_joinCondition)
                 Return _joinCondition
             End If
@@ -856,7 +856,7 @@ Public MustInherit Class _EmprestimoMovFunc
 					If  _clause.JoinConditions.ContainsKey(ColumnNames.NumEmprestimo_EmpFunc) Then
 						where =  _clause.JoinConditions(ColumnNames.NumEmprestimo_EmpFunc)
 					Else
-						where = New Talledex.UAU.DAL.JoinCondition(ColumnNames.NumEmprestimo_EmpFunc, Parameters.NumEmprestimo_EmpFunc, "", Talledex.UAU.DAL.WhereParameter.Operand.ExternalRef, False, Nothing, "EmprestimoMovFunc")
+						where = New Talledex.UAU.DAL.JoinCondition(ColumnNames.NumEmprestimo_EmpFunc, Parameters.NumEmprestimo_EmpFunc, "", Talledex.UAU.DAL.WhereParameter.Operand.Equal, False, Nothing, "EmprestimoMovFunc")
                         _clause.AddJoinCondition(where)
 					End If
 					Return where
@@ -870,7 +870,7 @@ Public MustInherit Class _EmprestimoMovFunc
 					If  _clause.JoinConditions.ContainsKey(ColumnNames.NumCapRH_EmpFunc) Then
 						where =  _clause.JoinConditions(ColumnNames.NumCapRH_EmpFunc)
 					Else
-						where = New Talledex.UAU.DAL.JoinCondition(ColumnNames.NumCapRH_EmpFunc, Parameters.NumCapRH_EmpFunc, "", Talledex.UAU.DAL.WhereParameter.Operand.ExternalRef, False, Nothing, "EmprestimoMovFunc")
+						where = New Talledex.UAU.DAL.JoinCondition(ColumnNames.NumCapRH_EmpFunc, Parameters.NumCapRH_EmpFunc, "", Talledex.UAU.DAL.WhereParameter.Operand.Equal, False, Nothing, "EmprestimoMovFunc")
                         _clause.AddJoinCondition(where)
 					End If
 					Return where
@@ -884,7 +884,7 @@ Public MustInherit Class _EmprestimoMovFunc
 					If  _clause.JoinConditions.ContainsKey(ColumnNames.CodProvDesc_EmpFunc) Then
 						where =  _clause.JoinConditions(ColumnNames.CodProvDesc_EmpFunc)
 					Else
-						where = New Talledex.UAU.DAL.JoinCondition(ColumnNames.CodProvDesc_EmpFunc, Parameters.CodProvDesc_EmpFunc, "", Talledex.UAU.DAL.WhereParameter.Operand.ExternalRef, False, Nothing, "EmprestimoMovFunc")
+						where = New Talledex.UAU.DAL.JoinCondition(ColumnNames.CodProvDesc_EmpFunc, Parameters.CodProvDesc_EmpFunc, "", Talledex.UAU.DAL.WhereParameter.Operand.Equal, False, Nothing, "EmprestimoMovFunc")
                         _clause.AddJoinCondition(where)
 					End If
 					Return where
@@ -898,7 +898,7 @@ Public MustInherit Class _EmprestimoMovFunc
 					If  _clause.JoinConditions.ContainsKey(ColumnNames.NumMovF_EmpFunc) Then
 						where =  _clause.JoinConditions(ColumnNames.NumMovF_EmpFunc)
 					Else
-						where = New Talledex.UAU.DAL.JoinCondition(ColumnNames.NumMovF_EmpFunc, Parameters.NumMovF_EmpFunc, "", Talledex.UAU.DAL.WhereParameter.Operand.ExternalRef, False, Nothing, "EmprestimoMovFunc")
+						where = New Talledex.UAU.DAL.JoinCondition(ColumnNames.NumMovF_EmpFunc, Parameters.NumMovF_EmpFunc, "", Talledex.UAU.DAL.WhereParameter.Operand.Equal, False, Nothing, "EmprestimoMovFunc")
                         _clause.AddJoinCondition(where)
 					End If
 					Return where
@@ -912,7 +912,7 @@ Public MustInherit Class _EmprestimoMovFunc
 					If  _clause.JoinConditions.ContainsKey(ColumnNames.ValorParc_EmpFunc) Then
 						where =  _clause.JoinConditions(ColumnNames.ValorParc_EmpFunc)
 					Else
-						where = New Talledex.UAU.DAL.JoinCondition(ColumnNames.ValorParc_EmpFunc, Parameters.ValorParc_EmpFunc, "", Talledex.UAU.DAL.WhereParameter.Operand.ExternalRef, False, Nothing, "EmprestimoMovFunc")
+						where = New Talledex.UAU.DAL.JoinCondition(ColumnNames.ValorParc_EmpFunc, Parameters.ValorParc_EmpFunc, "", Talledex.UAU.DAL.WhereParameter.Operand.Equal, False, Nothing, "EmprestimoMovFunc")
                         _clause.AddJoinCondition(where)
 					End If
 					Return where

@@ -451,35 +451,35 @@ Public MustInherit Class _EstabelecimentosObras
             ''' </summary>
             Public ReadOnly Property NumEst_esob() As WhereParameter
                 Get
-                    Dim whereParam As WhereParameter = New WhereParameter(ColumnNames.NumEst_esob, Parameters.NumEst_esob, WhereParameter.Operand.EqualsToEqual)
+                    Dim whereParam As WhereParameter = New WhereParameter(ColumnNames.NumEst_esob, Parameters.NumEst_esob, WhereParameter.Operand.Equal)
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, whereParam)
                     Return whereParam
                 End Get
             End Property
             Public ReadOnly Property Empresa_esob() As WhereParameter
                 Get
-                    Dim whereParam As WhereParameter = New WhereParameter(ColumnNames.Empresa_esob, Parameters.Empresa_esob, WhereParameter.Operand.EqualsToEqual)
+                    Dim whereParam As WhereParameter = New WhereParameter(ColumnNames.Empresa_esob, Parameters.Empresa_esob, WhereParameter.Operand.Equal)
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, whereParam)
                     Return whereParam
                 End Get
             End Property
             Public ReadOnly Property Obra_esob() As WhereParameter
                 Get
-                    Dim whereParam As WhereParameter = New WhereParameter(ColumnNames.Obra_esob, Parameters.Obra_esob, WhereParameter.Operand.EqualsToEqual)
+                    Dim whereParam As WhereParameter = New WhereParameter(ColumnNames.Obra_esob, Parameters.Obra_esob, WhereParameter.Operand.Equal)
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, whereParam)
                     Return whereParam
                 End Get
             End Property
             Public ReadOnly Property UsrCad_esob() As WhereParameter
                 Get
-                    Dim whereParam As WhereParameter = New WhereParameter(ColumnNames.UsrCad_esob, Parameters.UsrCad_esob, WhereParameter.Operand.EqualsToEqual)
+                    Dim whereParam As WhereParameter = New WhereParameter(ColumnNames.UsrCad_esob, Parameters.UsrCad_esob, WhereParameter.Operand.Equal)
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, whereParam)
                     Return whereParam
                 End Get
             End Property
             Public ReadOnly Property DataCad_esob() As WhereParameter
                 Get
-                    Dim whereParam As WhereParameter = New WhereParameter(ColumnNames.DataCad_esob, Parameters.DataCad_esob, WhereParameter.Operand.EqualsToEqual)
+                    Dim whereParam As WhereParameter = New WhereParameter(ColumnNames.DataCad_esob, Parameters.DataCad_esob, WhereParameter.Operand.Equal)
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, whereParam)
                     Return whereParam
                 End Get
@@ -696,7 +696,7 @@ Public MustInherit Class _EstabelecimentosObras
             If Me._joinparameter.JoinConditions.ContainsKey(FieldName) Then
                 Join = Me._joinparameter.JoinConditions(FieldName)
             Else
-                Join = New JoinCondition(FieldName, ColumnParameter, "", WhereParameter.Operand.EqualsToEqual, False, Nothing, Nothing)
+                Join = New JoinCondition(FieldName, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
                 Me._joinparameter.AddJoinCondition(Join)
             End If
 
@@ -772,7 +772,7 @@ Public MustInherit Class _EstabelecimentosObras
                     If Me._clause.JoinConditions.ContainsKey("NumEst_esob") Then
                         joinCond = Me._clause.JoinConditions("NumEst_esob")
                     Else
-                        joinCond = New JoinCondition("NumEst_esob", Parameters.NumEst_esob, "", WhereParameter.Operand.EqualsToEqual, False, Nothing, "EstabelecimentosObras")
+                        joinCond = New JoinCondition("NumEst_esob", Parameters.NumEst_esob, "", WhereParameter.Operand.Equal, False, Nothing, "EstabelecimentosObras")
                         Me._clause.AddJoinCondition(joinCond)
                     End If
 
@@ -786,7 +786,7 @@ Public MustInherit Class _EstabelecimentosObras
                     If Me._clause.JoinConditions.ContainsKey("Empresa_esob") Then
                         joinCond = Me._clause.JoinConditions("Empresa_esob")
                     Else
-                        joinCond = New JoinCondition("Empresa_esob", Parameters.Empresa_esob, "", WhereParameter.Operand.EqualsToEqual, False, Nothing, "EstabelecimentosObras")
+                        joinCond = New JoinCondition("Empresa_esob", Parameters.Empresa_esob, "", WhereParameter.Operand.Equal, False, Nothing, "EstabelecimentosObras")
                         Me._clause.AddJoinCondition(joinCond)
                     End If
 
@@ -800,7 +800,7 @@ Public MustInherit Class _EstabelecimentosObras
                     If Me._clause.JoinConditions.ContainsKey("Obra_esob") Then
                         joinCond = Me._clause.JoinConditions("Obra_esob")
                     Else
-                        joinCond = New JoinCondition("Obra_esob", Parameters.Obra_esob, "", WhereParameter.Operand.EqualsToEqual, False, Nothing, "EstabelecimentosObras")
+                        joinCond = New JoinCondition("Obra_esob", Parameters.Obra_esob, "", WhereParameter.Operand.Equal, False, Nothing, "EstabelecimentosObras")
                         Me._clause.AddJoinCondition(joinCond)
                     End If
 
@@ -814,7 +814,7 @@ Public MustInherit Class _EstabelecimentosObras
                     If Me._clause.JoinConditions.ContainsKey("UsrCad_esob") Then
                         joinCond = Me._clause.JoinConditions("UsrCad_esob")
                     Else
-                        joinCond = New JoinCondition("UsrCad_esob", Parameters.UsrCad_esob, "", WhereParameter.Operand.EqualsToEqual, False, Nothing, "EstabelecimentosObras")
+                        joinCond = New JoinCondition("UsrCad_esob", Parameters.UsrCad_esob, "", WhereParameter.Operand.Equal, False, Nothing, "EstabelecimentosObras")
                         Me._clause.AddJoinCondition(joinCond)
                     End If
 
@@ -828,7 +828,7 @@ Public MustInherit Class _EstabelecimentosObras
                     If Me._clause.JoinConditions.ContainsKey("DataCad_esob") Then
                         joinCond = Me._clause.JoinConditions("DataCad_esob")
                     Else
-                        joinCond = New JoinCondition("DataCad_esob", Parameters.DataCad_esob, "", WhereParameter.Operand.EqualsToEqual, False, Nothing, "EstabelecimentosObras")
+                        joinCond = New JoinCondition("DataCad_esob", Parameters.DataCad_esob, "", WhereParameter.Operand.Equal, False, Nothing, "EstabelecimentosObras")
                         Me._clause.AddJoinCondition(joinCond)
                     End If
 

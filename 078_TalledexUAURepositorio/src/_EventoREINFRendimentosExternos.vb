@@ -539,7 +539,6 @@ Public MustInherit Class _EventoREINFRendimentosExternos
     ''' <summary>
     ''' Exposes the column names to COM clients. ColumnNames itself is hidden from COM.
     ''' </summary>
-    <System.Runtime.InteropServices.ClassInterface(System.Runtime.InteropServices.ClassInterfaceType.None)> _
     <ComClass()> _
     Public Class EventoREINFRendimentosExternosColumnNames
 

@@ -32,7 +32,7 @@ Public MustInherit Class _EventoWebhook
             ''' </summary>
             Public ReadOnly Property Codigo_ewk() As WhereParameter
                 Get
-                    Dim where As WhereParameter = New WhereParameter(ColumnNames.Codigo_ewk, Parameters.Codigo_ewk, WhereParameter.Operand.Eq)
+                    Dim where As WhereParameter = New WhereParameter(ColumnNames.Codigo_ewk, Parameters.Codigo_ewk, WhereParameter.Operand.Equal)
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource,where)
                     Return where
                 End Get
@@ -40,7 +40,7 @@ Public MustInherit Class _EventoWebhook
 
             Public ReadOnly Property Evento_ewk() As WhereParameter
                 Get
-                    Dim where As WhereParameter = New WhereParameter(ColumnNames.Evento_ewk, Parameters.Evento_ewk, WhereParameter.Operand.Eq)
+                    Dim where As WhereParameter = New WhereParameter(ColumnNames.Evento_ewk, Parameters.Evento_ewk, WhereParameter.Operand.Equal)
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource,where)
                     Return where
                 End Get
@@ -48,7 +48,7 @@ Public MustInherit Class _EventoWebhook
 
             Public ReadOnly Property Descricao_ewk() As WhereParameter
                 Get
-                    Dim where As WhereParameter = New WhereParameter(ColumnNames.Descricao_ewk, Parameters.Descricao_ewk, WhereParameter.Operand.Eq)
+                    Dim where As WhereParameter = New WhereParameter(ColumnNames.Descricao_ewk, Parameters.Descricao_ewk, WhereParameter.Operand.Equal)
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource,where)
                     Return where
                 End Get
@@ -253,7 +253,7 @@ Public MustInherit Class _EventoWebhook
                     If Me._clause.JoinConditions.ContainsKey(ColumnNames.Codigo_ewk) Then
                         where = Me._clause.JoinConditions(ColumnNames.Codigo_ewk)
                     Else
-                        where = New JoinCondition(ColumnNames.Codigo_ewk, Parameters.Codigo_ewk, "", WhereParameter.Operand.Eq, False, Nothing, "EventoWebhook")
+                        where = New JoinCondition(ColumnNames.Codigo_ewk, Parameters.Codigo_ewk, "", WhereParameter.Operand.Equal, False, Nothing, "EventoWebhook")
                         Me._clause.AddJoinCondition(where)
                     End If
                     Return where
@@ -266,7 +266,7 @@ Public MustInherit Class _EventoWebhook
                     If Me._clause.JoinConditions.ContainsKey(ColumnNames.Evento_ewk) Then
                         where = Me._clause.JoinConditions(ColumnNames.Evento_ewk)
                     Else
-                        where = New JoinCondition(ColumnNames.Evento_ewk, Parameters.Evento_ewk, "", WhereParameter.Operand.Eq, False, Nothing, "EventoWebhook")
+                        where = New JoinCondition(ColumnNames.Evento_ewk, Parameters.Evento_ewk, "", WhereParameter.Operand.Equal, False, Nothing, "EventoWebhook")
                         Me._clause.AddJoinCondition(where)
                     End If
                     Return where
@@ -279,7 +279,7 @@ Public MustInherit Class _EventoWebhook
                     If Me._clause.JoinConditions.ContainsKey(ColumnNames.Descricao_ewk) Then
                         where = Me._clause.JoinConditions(ColumnNames.Descricao_ewk)
                     Else
-                        where = New JoinCondition(ColumnNames.Descricao_ewk, Parameters.Descricao_ewk, "", WhereParameter.Operand.Eq, False, Nothing, "EventoWebhook")
+                        where = New JoinCondition(ColumnNames.Descricao_ewk, Parameters.Descricao_ewk, "", WhereParameter.Operand.Equal, False, Nothing, "EventoWebhook")
                         Me._clause.AddJoinCondition(where)
                     End If
                     Return where

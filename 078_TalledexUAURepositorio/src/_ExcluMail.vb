@@ -1126,7 +1126,6 @@ Partial Public MustInherit Class _ExcluMail
 	''' COM-visible mirror of ColumnNames. Constants in a ComVisible(False) class cannot be
 	''' reached by COM callers, so each one is exposed as a read-only property.
 	''' </summary>
-	<System.Runtime.InteropServices.ClassInterface(System.Runtime.InteropServices.ClassInterfaceType.None)> _
 	<ComClass()> _
 	Public Class ExcluMailColumnNames
 

@@ -571,7 +571,7 @@ Public MustInherit Class _ExposicaoRiscoFunc
 		#Region "Num_ExpRFun"
 			Public ReadOnly Property Num_ExpRFun() As WhereParameter
 				Get
-					Dim where As WhereParameter = New WhereParameter(ColumnNames.Num_ExpRFun, Parameters.Num_ExpRFun, WhereParameter.Operand.Eq)
+					Dim where As WhereParameter = New WhereParameter(ColumnNames.Num_ExpRFun, Parameters.Num_ExpRFun, WhereParameter.Operand.Equal)
 					' Each read of a tear-off property adds a new condition to the query. Reading
 					' it twice adds the filter twice, which is why the WhereClause properties
 					' cache their result.
@@ -584,7 +584,7 @@ Public MustInherit Class _ExposicaoRiscoFunc
 		#Region "NumCapRH_ExpRFun"
 			Public ReadOnly Property NumCapRH_ExpRFun() As WhereParameter
 				Get
-					Dim where As WhereParameter = New WhereParameter(ColumnNames.NumCapRH_ExpRFun, Parameters.NumCapRH_ExpRFun, WhereParameter.Operand.Eq)
+					Dim where As WhereParameter = New WhereParameter(ColumnNames.NumCapRH_ExpRFun, Parameters.NumCapRH_ExpRFun, WhereParameter.Operand.Equal)
 					Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
 					Return where
 				End Get
@@ -594,7 +594,7 @@ Public MustInherit Class _ExposicaoRiscoFunc
 		#Region "DataInicio_ExpRFun"
 			Public ReadOnly Property DataInicio_ExpRFun() As WhereParameter
 				Get
-					Dim where As WhereParameter = New WhereParameter(ColumnNames.DataInicio_ExpRFun, Parameters.DataInicio_ExpRFun, WhereParameter.Operand.Eq)
+					Dim where As WhereParameter = New WhereParameter(ColumnNames.DataInicio_ExpRFun, Parameters.DataInicio_ExpRFun, WhereParameter.Operand.Equal)
 					Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
 					Return where
 				End Get
@@ -604,7 +604,7 @@ Public MustInherit Class _ExposicaoRiscoFunc
 		#Region "DataTermino_ExpRFun"
 			Public ReadOnly Property DataTermino_ExpRFun() As WhereParameter
 				Get
-					Dim where As WhereParameter = New WhereParameter(ColumnNames.DataTermino_ExpRFun, Parameters.DataTermino_ExpRFun, WhereParameter.Operand.Eq)
+					Dim where As WhereParameter = New WhereParameter(ColumnNames.DataTermino_ExpRFun, Parameters.DataTermino_ExpRFun, WhereParameter.Operand.Equal)
 					Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
 					Return where
 				End Get
@@ -614,7 +614,7 @@ Public MustInherit Class _ExposicaoRiscoFunc
 		#Region "Anexos_ExpRFun"
 			Public ReadOnly Property Anexos_ExpRFun() As WhereParameter
 				Get
-					Dim where As WhereParameter = New WhereParameter(ColumnNames.Anexos_ExpRFun, Parameters.Anexos_ExpRFun, WhereParameter.Operand.Eq)
+					Dim where As WhereParameter = New WhereParameter(ColumnNames.Anexos_ExpRFun, Parameters.Anexos_ExpRFun, WhereParameter.Operand.Equal)
 					Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
 					Return where
 				End Get
@@ -624,7 +624,7 @@ Public MustInherit Class _ExposicaoRiscoFunc
 		#Region "DataAlt_ExpRFun"
 			Public ReadOnly Property DataAlt_ExpRFun() As WhereParameter
 				Get
-					Dim where As WhereParameter = New WhereParameter(ColumnNames.DataAlt_ExpRFun, Parameters.DataAlt_ExpRFun, WhereParameter.Operand.Eq)
+					Dim where As WhereParameter = New WhereParameter(ColumnNames.DataAlt_ExpRFun, Parameters.DataAlt_ExpRFun, WhereParameter.Operand.Equal)
 					Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
 					Return where
 				End Get
@@ -634,7 +634,7 @@ Public MustInherit Class _ExposicaoRiscoFunc
 		#Region "UsrAlt_ExpRFun"
 			Public ReadOnly Property UsrAlt_ExpRFun() As WhereParameter
 				Get
-					Dim where As WhereParameter = New WhereParameter(ColumnNames.UsrAlt_ExpRFun, Parameters.UsrAlt_ExpRFun, WhereParameter.Operand.Eq)
+					Dim where As WhereParameter = New WhereParameter(ColumnNames.UsrAlt_ExpRFun, Parameters.UsrAlt_ExpRFun, WhereParameter.Operand.Equal)
 					Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
 					Return where
 				End Get
@@ -1103,7 +1103,7 @@ Public MustInherit Class _ExposicaoRiscoFunc
             If _joinparameter.JoinConditions.ContainsKey(ColumnName) Then
                 Condition = _joinparameter.JoinConditions(ColumnName)
             Else
-                Condition = new JoinCondition(ColumnName, ColumnParameter,"", WhereParameter.Operand.Eq , false, Nothing, Nothing)
+                Condition = new JoinCondition(ColumnName, ColumnParameter,"", WhereParameter.Operand.Equal , false, Nothing, Nothing)
                 _joinparameter.AddJoinCondition(Condition)
             End If
 
@@ -1122,7 +1122,7 @@ Public MustInherit Class _ExposicaoRiscoFunc
                     If _clause.JoinConditions.ContainsKey( ColumnNames.Num_ExpRFun) Then
                     Return _clause.JoinConditions(ColumnNames.Num_ExpRFun)
                     Else
-                    Dim WhereC As JoinCondition = New JoinCondition(ColumnNames.Num_ExpRFun, Parameters.Num_ExpRFun,"",WhereParameter.Operand.Eq,false,Nothing, "ExposicaoRiscoFunc")
+                    Dim WhereC As JoinCondition = New JoinCondition(ColumnNames.Num_ExpRFun, Parameters.Num_ExpRFun,"",WhereParameter.Operand.Equal,false,Nothing, "ExposicaoRiscoFunc")
                     _clause.AddJoinCondition(WhereC)
                     Return WhereC
                     End If
@@ -1134,7 +1134,7 @@ Public MustInherit Class _ExposicaoRiscoFunc
                     If _clause.JoinConditions.ContainsKey( ColumnNames.NumCapRH_ExpRFun) Then
                     Return _clause.JoinConditions(ColumnNames.NumCapRH_ExpRFun)
                     Else
-                    Dim WhereC As JoinCondition = New JoinCondition(ColumnNames.NumCapRH_ExpRFun, Parameters.NumCapRH_ExpRFun,"",WhereParameter.Operand.Eq,false,Nothing, "ExposicaoRiscoFunc")
+                    Dim WhereC As JoinCondition = New JoinCondition(ColumnNames.NumCapRH_ExpRFun, Parameters.NumCapRH_ExpRFun,"",WhereParameter.Operand.Equal,false,Nothing, "ExposicaoRiscoFunc")
                     _clause.AddJoinCondition(WhereC)
                     Return WhereC
                     End If
@@ -1146,7 +1146,7 @@ Public MustInherit Class _ExposicaoRiscoFunc
                     If _clause.JoinConditions.ContainsKey( ColumnNames.DataInicio_ExpRFun) Then
                     Return _clause.JoinConditions(ColumnNames.DataInicio_ExpRFun)
                     Else
-                    Dim WhereC As JoinCondition = New JoinCondition(ColumnNames.DataInicio_ExpRFun, Parameters.DataInicio_ExpRFun,"",WhereParameter.Operand.Eq,false,Nothing, "ExposicaoRiscoFunc")
+                    Dim WhereC As JoinCondition = New JoinCondition(ColumnNames.DataInicio_ExpRFun, Parameters.DataInicio_ExpRFun,"",WhereParameter.Operand.Equal,false,Nothing, "ExposicaoRiscoFunc")
                     _clause.AddJoinCondition(WhereC)
                     Return WhereC
                     End If
@@ -1158,7 +1158,7 @@ Public MustInherit Class _ExposicaoRiscoFunc
                     If _clause.JoinConditions.ContainsKey( ColumnNames.DataTermino_ExpRFun) Then
                     Return _clause.JoinConditions(ColumnNames.DataTermino_ExpRFun)
                     Else
-                    Dim WhereC As JoinCondition = New JoinCondition(ColumnNames.DataTermino_ExpRFun, Parameters.DataTermino_ExpRFun,"",WhereParameter.Operand.Eq,false,Nothing, "ExposicaoRiscoFunc")
+                    Dim WhereC As JoinCondition = New JoinCondition(ColumnNames.DataTermino_ExpRFun, Parameters.DataTermino_ExpRFun,"",WhereParameter.Operand.Equal,false,Nothing, "ExposicaoRiscoFunc")
                     _clause.AddJoinCondition(WhereC)
                     Return WhereC
                     End If
@@ -1170,7 +1170,7 @@ Public MustInherit Class _ExposicaoRiscoFunc
                     If _clause.JoinConditions.ContainsKey( ColumnNames.Anexos_ExpRFun) Then
                     Return _clause.JoinConditions(ColumnNames.Anexos_ExpRFun)
                     Else
-                    Dim WhereC As JoinCondition = New JoinCondition(ColumnNames.Anexos_ExpRFun, Parameters.Anexos_ExpRFun,"",WhereParameter.Operand.Eq,false,Nothing, "ExposicaoRiscoFunc")
+                    Dim WhereC As JoinCondition = New JoinCondition(ColumnNames.Anexos_ExpRFun, Parameters.Anexos_ExpRFun,"",WhereParameter.Operand.Equal,false,Nothing, "ExposicaoRiscoFunc")
                     _clause.AddJoinCondition(WhereC)
                     Return WhereC
                     End If
@@ -1182,7 +1182,7 @@ Public MustInherit Class _ExposicaoRiscoFunc
                     If _clause.JoinConditions.ContainsKey( ColumnNames.DataAlt_ExpRFun) Then
                     Return _clause.JoinConditions(ColumnNames.DataAlt_ExpRFun)
                     Else
-                    Dim WhereC As JoinCondition = New JoinCondition(ColumnNames.DataAlt_ExpRFun, Parameters.DataAlt_ExpRFun,"",WhereParameter.Operand.Eq,false,Nothing, "ExposicaoRiscoFunc")
+                    Dim WhereC As JoinCondition = New JoinCondition(ColumnNames.DataAlt_ExpRFun, Parameters.DataAlt_ExpRFun,"",WhereParameter.Operand.Equal,false,Nothing, "ExposicaoRiscoFunc")
                     _clause.AddJoinCondition(WhereC)
                     Return WhereC
                     End If
@@ -1194,7 +1194,7 @@ Public MustInherit Class _ExposicaoRiscoFunc
                     If _clause.JoinConditions.ContainsKey( ColumnNames.UsrAlt_ExpRFun) Then
                     Return _clause.JoinConditions(ColumnNames.UsrAlt_ExpRFun)
                     Else
-                    Dim WhereC As JoinCondition = New JoinCondition(ColumnNames.UsrAlt_ExpRFun, Parameters.UsrAlt_ExpRFun,"",WhereParameter.Operand.Eq,false,Nothing, "ExposicaoRiscoFunc")
+                    Dim WhereC As JoinCondition = New JoinCondition(ColumnNames.UsrAlt_ExpRFun, Parameters.UsrAlt_ExpRFun,"",WhereParameter.Operand.Equal,false,Nothing, "ExposicaoRiscoFunc")
                     _clause.AddJoinCondition(WhereC)
                     Return WhereC
                     End If

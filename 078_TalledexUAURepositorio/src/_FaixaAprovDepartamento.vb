@@ -457,7 +457,7 @@ Public MustInherit Class _FaixaAprovDepartamento
                 Get
                     ' Equality is the starting operand. The caller sets the value, and may
                     ' change the operand, on the returned object.
-                    Dim where As WhereParameter = New WhereParameter(ColumnNames.CodCadDepartamentos_fApDep, Parameters.CodCadDepartamentos_fApDep, WhereParameter.Operand.EqualTo)
+                    Dim where As WhereParameter = New WhereParameter(ColumnNames.CodCadDepartamentos_fApDep, Parameters.CodCadDepartamentos_fApDep, WhereParameter.Operand.Equal)
                     ' Registered at once, so a condition read only through TearOff still
                     ' becomes part of the query.
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
@@ -469,7 +469,7 @@ Public MustInherit Class _FaixaAprovDepartamento
             Public ReadOnly Property NumFaixaAp_fApDep() As WhereParameter
 
                 Get
-                    Dim where As WhereParameter = New WhereParameter(ColumnNames.NumFaixaAp_fApDep, Parameters.NumFaixaAp_fApDep, WhereParameter.Operand.EqualTo)
+                    Dim where As WhereParameter = New WhereParameter(ColumnNames.NumFaixaAp_fApDep, Parameters.NumFaixaAp_fApDep, WhereParameter.Operand.Equal)
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
                     Return where
                 End Get
@@ -479,7 +479,7 @@ Public MustInherit Class _FaixaAprovDepartamento
             Public ReadOnly Property NumEstAp_fApDep() As WhereParameter
 
                 Get
-                    Dim where As WhereParameter = New WhereParameter(ColumnNames.NumEstAp_fApDep, Parameters.NumEstAp_fApDep, WhereParameter.Operand.EqualTo)
+                    Dim where As WhereParameter = New WhereParameter(ColumnNames.NumEstAp_fApDep, Parameters.NumEstAp_fApDep, WhereParameter.Operand.Equal)
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
                     Return where
                 End Get
@@ -489,7 +489,7 @@ Public MustInherit Class _FaixaAprovDepartamento
             Public ReadOnly Property CodCadCargos_fApDep() As WhereParameter
 
                 Get
-                    Dim where As WhereParameter = New WhereParameter(ColumnNames.CodCadCargos_fApDep, Parameters.CodCadCargos_fApDep, WhereParameter.Operand.EqualTo)
+                    Dim where As WhereParameter = New WhereParameter(ColumnNames.CodCadCargos_fApDep, Parameters.CodCadCargos_fApDep, WhereParameter.Operand.Equal)
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
                     Return where
                 End Get
@@ -499,7 +499,7 @@ Public MustInherit Class _FaixaAprovDepartamento
             Public ReadOnly Property Sequencia_fApDep() As WhereParameter
 
                 Get
-                    Dim where As WhereParameter = New WhereParameter(ColumnNames.Sequencia_fApDep, Parameters.Sequencia_fApDep, WhereParameter.Operand.EqualTo)
+                    Dim where As WhereParameter = New WhereParameter(ColumnNames.Sequencia_fApDep, Parameters.Sequencia_fApDep, WhereParameter.Operand.Equal)
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
                     Return where
                 End Get
@@ -858,7 +858,7 @@ Public MustInherit Class _FaixaAprovDepartamento
                 joinCond = Me._joinparameter.JoinConditions.Item(key)
             Else
                 ' A new condition always starts with the equality operand.
-                joinCond = New JoinCondition(key, ColumnParameter, "", WhereParameter.Operand.EqualTo, False, Nothing, Nothing)
+                joinCond = New JoinCondition(key, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
                 Me._joinparameter.AddJoinCondition(joinCond)
             End If
 
@@ -944,7 +944,7 @@ Public MustInherit Class _FaixaAprovDepartamento
                     Else
                         ' The last argument names this table as the side the condition's
                         ' column belongs to.
-                        where = New JoinCondition("CodCadDepartamentos_fApDep", Parameters.CodCadDepartamentos_fApDep, "", WhereParameter.Operand.EqualTo, False, Nothing, "FaixaAprovDepartamento")
+                        where = New JoinCondition("CodCadDepartamentos_fApDep", Parameters.CodCadDepartamentos_fApDep, "", WhereParameter.Operand.Equal, False, Nothing, "FaixaAprovDepartamento")
                         Me._clause.AddJoinCondition(where)
                     End If
 
@@ -958,7 +958,7 @@ Public MustInherit Class _FaixaAprovDepartamento
                     If Me._clause.JoinConditions.ContainsKey(ColumnNames.NumFaixaAp_fApDep) Then
                         where = Me._clause.JoinConditions.Item(ColumnNames.NumFaixaAp_fApDep)
                     Else
-                        where = New JoinCondition("NumFaixaAp_fApDep", Parameters.NumFaixaAp_fApDep, "", WhereParameter.Operand.EqualTo, False, Nothing, "FaixaAprovDepartamento")
+                        where = New JoinCondition("NumFaixaAp_fApDep", Parameters.NumFaixaAp_fApDep, "", WhereParameter.Operand.Equal, False, Nothing, "FaixaAprovDepartamento")
                         Me._clause.AddJoinCondition(where)
                     End If
 
@@ -972,7 +972,7 @@ Public MustInherit Class _FaixaAprovDepartamento
                     If Me._clause.JoinConditions.ContainsKey(ColumnNames.NumEstAp_fApDep) Then
                         where = Me._clause.JoinConditions.Item(ColumnNames.NumEstAp_fApDep)
                     Else
-                        where = New JoinCondition("NumEstAp_fApDep", Parameters.NumEstAp_fApDep, "", WhereParameter.Operand.EqualTo, False, Nothing, "FaixaAprovDepartamento")
+                        where = New JoinCondition("NumEstAp_fApDep", Parameters.NumEstAp_fApDep, "", WhereParameter.Operand.Equal, False, Nothing, "FaixaAprovDepartamento")
                         Me._clause.AddJoinCondition(where)
                     End If
 
@@ -986,7 +986,7 @@ Public MustInherit Class _FaixaAprovDepartamento
                     If Me._clause.JoinConditions.ContainsKey(ColumnNames.CodCadCargos_fApDep) Then
                         where = Me._clause.JoinConditions.Item(ColumnNames.CodCadCargos_fApDep)
                     Else
-                        where = New JoinCondition("CodCadCargos_fApDep", Parameters.CodCadCargos_fApDep, "", WhereParameter.Operand.EqualTo, False, Nothing, "FaixaAprovDepartamento")
+                        where = New JoinCondition("CodCadCargos_fApDep", Parameters.CodCadCargos_fApDep, "", WhereParameter.Operand.Equal, False, Nothing, "FaixaAprovDepartamento")
                         Me._clause.AddJoinCondition(where)
                     End If
 
@@ -1000,7 +1000,7 @@ Public MustInherit Class _FaixaAprovDepartamento
                     If Me._clause.JoinConditions.ContainsKey(ColumnNames.Sequencia_fApDep) Then
                         where = Me._clause.JoinConditions.Item(ColumnNames.Sequencia_fApDep)
                     Else
-                        where = New JoinCondition("Sequencia_fApDep", Parameters.Sequencia_fApDep, "", WhereParameter.Operand.EqualTo, False, Nothing, "FaixaAprovDepartamento")
+                        where = New JoinCondition("Sequencia_fApDep", Parameters.Sequencia_fApDep, "", WhereParameter.Operand.Equal, False, Nothing, "FaixaAprovDepartamento")
                         Me._clause.AddJoinCondition(where)
                     End If
 

@@ -70,7 +70,7 @@ Public MustInherit Class _FechaApur
             ''' </summary>
             Public ReadOnly Property Empresa_fa() As WhereParameter
                 Get
-                    Dim where As WhereParameter = New WhereParameter(ColumnNames.Empresa_fa, Parameters.Empresa_fa, WhereParameter.Operand.EqualTo)
+                    Dim where As WhereParameter = New WhereParameter(ColumnNames.Empresa_fa, Parameters.Empresa_fa, WhereParameter.Operand.Equal)
                     ' The condition is registered under QuerySource, that is, "FechaApur".
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
                     Return where
@@ -79,7 +79,7 @@ Public MustInherit Class _FechaApur
 
             Public ReadOnly Property Mes_fa() As WhereParameter
                 Get
-                    Dim where As WhereParameter = New WhereParameter(ColumnNames.Mes_fa, Parameters.Mes_fa, WhereParameter.Operand.EqualTo)
+                    Dim where As WhereParameter = New WhereParameter(ColumnNames.Mes_fa, Parameters.Mes_fa, WhereParameter.Operand.Equal)
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
                     Return where
                 End Get
@@ -87,7 +87,7 @@ Public MustInherit Class _FechaApur
 
             Public ReadOnly Property TipoApur_fa() As WhereParameter
                 Get
-                    Dim where As WhereParameter = New WhereParameter(ColumnNames.TipoApur_fa, Parameters.TipoApur_fa, WhereParameter.Operand.EqualTo)
+                    Dim where As WhereParameter = New WhereParameter(ColumnNames.TipoApur_fa, Parameters.TipoApur_fa, WhereParameter.Operand.Equal)
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
                     Return where
                 End Get
@@ -95,7 +95,7 @@ Public MustInherit Class _FechaApur
 
             Public ReadOnly Property Status_fa() As WhereParameter
                 Get
-                    Dim where As WhereParameter = New WhereParameter(ColumnNames.Status_fa, Parameters.Status_fa, WhereParameter.Operand.EqualTo)
+                    Dim where As WhereParameter = New WhereParameter(ColumnNames.Status_fa, Parameters.Status_fa, WhereParameter.Operand.Equal)
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
                     Return where
                 End Get
@@ -103,7 +103,7 @@ Public MustInherit Class _FechaApur
 
             Public ReadOnly Property Quem_fa() As WhereParameter
                 Get
-                    Dim where As WhereParameter = New WhereParameter(ColumnNames.Quem_fa, Parameters.Quem_fa, WhereParameter.Operand.EqualTo)
+                    Dim where As WhereParameter = New WhereParameter(ColumnNames.Quem_fa, Parameters.Quem_fa, WhereParameter.Operand.Equal)
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
                     Return where
                 End Get
@@ -111,7 +111,7 @@ Public MustInherit Class _FechaApur
 
             Public ReadOnly Property OutDebDI_fa() As WhereParameter
                 Get
-                    Dim where As WhereParameter = New WhereParameter(ColumnNames.OutDebDI_fa, Parameters.OutDebDI_fa, WhereParameter.Operand.EqualTo)
+                    Dim where As WhereParameter = New WhereParameter(ColumnNames.OutDebDI_fa, Parameters.OutDebDI_fa, WhereParameter.Operand.Equal)
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
                     Return where
                 End Get
@@ -119,7 +119,7 @@ Public MustInherit Class _FechaApur
 
             Public ReadOnly Property EstCreDI_fa() As WhereParameter
                 Get
-                    Dim where As WhereParameter = New WhereParameter(ColumnNames.EstCreDI_fa, Parameters.EstCreDI_fa, WhereParameter.Operand.EqualTo)
+                    Dim where As WhereParameter = New WhereParameter(ColumnNames.EstCreDI_fa, Parameters.EstCreDI_fa, WhereParameter.Operand.Equal)
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
                     Return where
                 End Get
@@ -127,7 +127,7 @@ Public MustInherit Class _FechaApur
 
             Public ReadOnly Property OutCreCI_fa() As WhereParameter
                 Get
-                    Dim where As WhereParameter = New WhereParameter(ColumnNames.OutCreCI_fa, Parameters.OutCreCI_fa, WhereParameter.Operand.EqualTo)
+                    Dim where As WhereParameter = New WhereParameter(ColumnNames.OutCreCI_fa, Parameters.OutCreCI_fa, WhereParameter.Operand.Equal)
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
                     Return where
                 End Get
@@ -135,7 +135,7 @@ Public MustInherit Class _FechaApur
 
             Public ReadOnly Property EstDebCI_fa() As WhereParameter
                 Get
-                    Dim where As WhereParameter = New WhereParameter(ColumnNames.EstDebCI_fa, Parameters.EstDebCI_fa, WhereParameter.Operand.EqualTo)
+                    Dim where As WhereParameter = New WhereParameter(ColumnNames.EstDebCI_fa, Parameters.EstDebCI_fa, WhereParameter.Operand.Equal)
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
                     Return where
                 End Get
@@ -143,7 +143,7 @@ Public MustInherit Class _FechaApur
 
             Public ReadOnly Property DeducAp_fa() As WhereParameter
                 Get
-                    Dim where As WhereParameter = New WhereParameter(ColumnNames.DeducAp_fa, Parameters.DeducAp_fa, WhereParameter.Operand.EqualTo)
+                    Dim where As WhereParameter = New WhereParameter(ColumnNames.DeducAp_fa, Parameters.DeducAp_fa, WhereParameter.Operand.Equal)
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
                     Return where
                 End Get
@@ -151,7 +151,7 @@ Public MustInherit Class _FechaApur
 
             Public ReadOnly Property SaldoTrans_fa() As WhereParameter
                 Get
-                    Dim where As WhereParameter = New WhereParameter(ColumnNames.SaldoTrans_fa, Parameters.SaldoTrans_fa, WhereParameter.Operand.EqualTo)
+                    Dim where As WhereParameter = New WhereParameter(ColumnNames.SaldoTrans_fa, Parameters.SaldoTrans_fa, WhereParameter.Operand.Equal)
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
                     Return where
                 End Get
@@ -159,7 +159,7 @@ Public MustInherit Class _FechaApur
 
             Public ReadOnly Property NumRec_fa() As WhereParameter
                 Get
-                    Dim where As WhereParameter = New WhereParameter(ColumnNames.NumRec_fa, Parameters.NumRec_fa, WhereParameter.Operand.EqualTo)
+                    Dim where As WhereParameter = New WhereParameter(ColumnNames.NumRec_fa, Parameters.NumRec_fa, WhereParameter.Operand.Equal)
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
                     Return where
                 End Get
@@ -167,7 +167,7 @@ Public MustInherit Class _FechaApur
 
             Public ReadOnly Property DataRec_fa() As WhereParameter
                 Get
-                    Dim where As WhereParameter = New WhereParameter(ColumnNames.DataRec_fa, Parameters.DataRec_fa, WhereParameter.Operand.EqualTo)
+                    Dim where As WhereParameter = New WhereParameter(ColumnNames.DataRec_fa, Parameters.DataRec_fa, WhereParameter.Operand.Equal)
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
                     Return where
                 End Get
@@ -175,7 +175,7 @@ Public MustInherit Class _FechaApur
 
             Public ReadOnly Property VlOrgRec_fa() As WhereParameter
                 Get
-                    Dim where As WhereParameter = New WhereParameter(ColumnNames.VlOrgRec_fa, Parameters.VlOrgRec_fa, WhereParameter.Operand.EqualTo)
+                    Dim where As WhereParameter = New WhereParameter(ColumnNames.VlOrgRec_fa, Parameters.VlOrgRec_fa, WhereParameter.Operand.Equal)
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
                     Return where
                 End Get
@@ -183,7 +183,7 @@ Public MustInherit Class _FechaApur
 
             Public ReadOnly Property DataEntInf_fa() As WhereParameter
                 Get
-                    Dim where As WhereParameter = New WhereParameter(ColumnNames.DataEntInf_fa, Parameters.DataEntInf_fa, WhereParameter.Operand.EqualTo)
+                    Dim where As WhereParameter = New WhereParameter(ColumnNames.DataEntInf_fa, Parameters.DataEntInf_fa, WhereParameter.Operand.Equal)
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
                     Return where
                 End Get
@@ -191,7 +191,7 @@ Public MustInherit Class _FechaApur
 
             Public ReadOnly Property LocalEntInf_fa() As WhereParameter
                 Get
-                    Dim where As WhereParameter = New WhereParameter(ColumnNames.LocalEntInf_fa, Parameters.LocalEntInf_fa, WhereParameter.Operand.EqualTo)
+                    Dim where As WhereParameter = New WhereParameter(ColumnNames.LocalEntInf_fa, Parameters.LocalEntInf_fa, WhereParameter.Operand.Equal)
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
                     Return where
                 End Get
@@ -199,7 +199,7 @@ Public MustInherit Class _FechaApur
 
             Public ReadOnly Property CodigoObrigacao_fa() As WhereParameter
                 Get
-                    Dim where As WhereParameter = New WhereParameter(ColumnNames.CodigoObrigacao_fa, Parameters.CodigoObrigacao_fa, WhereParameter.Operand.EqualTo)
+                    Dim where As WhereParameter = New WhereParameter(ColumnNames.CodigoObrigacao_fa, Parameters.CodigoObrigacao_fa, WhereParameter.Operand.Equal)
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
                     Return where
                 End Get
@@ -207,7 +207,7 @@ Public MustInherit Class _FechaApur
 
             Public ReadOnly Property DataVenc_fa() As WhereParameter
                 Get
-                    Dim where As WhereParameter = New WhereParameter(ColumnNames.DataVenc_fa, Parameters.DataVenc_fa, WhereParameter.Operand.EqualTo)
+                    Dim where As WhereParameter = New WhereParameter(ColumnNames.DataVenc_fa, Parameters.DataVenc_fa, WhereParameter.Operand.Equal)
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
                     Return where
                 End Get
@@ -215,7 +215,7 @@ Public MustInherit Class _FechaApur
 
             Public ReadOnly Property NumCimp_fa() As WhereParameter
                 Get
-                    Dim where As WhereParameter = New WhereParameter(ColumnNames.NumCimp_fa, Parameters.NumCimp_fa, WhereParameter.Operand.EqualTo)
+                    Dim where As WhereParameter = New WhereParameter(ColumnNames.NumCimp_fa, Parameters.NumCimp_fa, WhereParameter.Operand.Equal)
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
                     Return where
                 End Get
@@ -223,7 +223,7 @@ Public MustInherit Class _FechaApur
 
             Public ReadOnly Property NumeroProcesso_fa() As WhereParameter
                 Get
-                    Dim where As WhereParameter = New WhereParameter(ColumnNames.NumeroProcesso_fa, Parameters.NumeroProcesso_fa, WhereParameter.Operand.EqualTo)
+                    Dim where As WhereParameter = New WhereParameter(ColumnNames.NumeroProcesso_fa, Parameters.NumeroProcesso_fa, WhereParameter.Operand.Equal)
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
                     Return where
                 End Get
@@ -231,7 +231,7 @@ Public MustInherit Class _FechaApur
 
             Public ReadOnly Property IndicadorOrigemProc_fa() As WhereParameter
                 Get
-                    Dim where As WhereParameter = New WhereParameter(ColumnNames.IndicadorOrigemProc_fa, Parameters.IndicadorOrigemProc_fa, WhereParameter.Operand.EqualTo)
+                    Dim where As WhereParameter = New WhereParameter(ColumnNames.IndicadorOrigemProc_fa, Parameters.IndicadorOrigemProc_fa, WhereParameter.Operand.Equal)
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
                     Return where
                 End Get
@@ -239,7 +239,7 @@ Public MustInherit Class _FechaApur
 
             Public ReadOnly Property DescrProcesso_fa() As WhereParameter
                 Get
-                    Dim where As WhereParameter = New WhereParameter(ColumnNames.DescrProcesso_fa, Parameters.DescrProcesso_fa, WhereParameter.Operand.EqualTo)
+                    Dim where As WhereParameter = New WhereParameter(ColumnNames.DescrProcesso_fa, Parameters.DescrProcesso_fa, WhereParameter.Operand.Equal)
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
                     Return where
                 End Get
@@ -247,7 +247,7 @@ Public MustInherit Class _FechaApur
 
             Public ReadOnly Property DescrCompl_fa() As WhereParameter
                 Get
-                    Dim where As WhereParameter = New WhereParameter(ColumnNames.DescrCompl_fa, Parameters.DescrCompl_fa, WhereParameter.Operand.EqualTo)
+                    Dim where As WhereParameter = New WhereParameter(ColumnNames.DescrCompl_fa, Parameters.DescrCompl_fa, WhereParameter.Operand.Equal)
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
                     Return where
                 End Get
@@ -255,7 +255,7 @@ Public MustInherit Class _FechaApur
 
             Public ReadOnly Property OutDebDoc_fa() As WhereParameter
                 Get
-                    Dim where As WhereParameter = New WhereParameter(ColumnNames.OutDebDoc_fa, Parameters.OutDebDoc_fa, WhereParameter.Operand.EqualTo)
+                    Dim where As WhereParameter = New WhereParameter(ColumnNames.OutDebDoc_fa, Parameters.OutDebDoc_fa, WhereParameter.Operand.Equal)
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
                     Return where
                 End Get
@@ -263,7 +263,7 @@ Public MustInherit Class _FechaApur
 
             Public ReadOnly Property OutCreDoc_fa() As WhereParameter
                 Get
-                    Dim where As WhereParameter = New WhereParameter(ColumnNames.OutCreDoc_fa, Parameters.OutCreDoc_fa, WhereParameter.Operand.EqualTo)
+                    Dim where As WhereParameter = New WhereParameter(ColumnNames.OutCreDoc_fa, Parameters.OutCreDoc_fa, WhereParameter.Operand.Equal)
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
                     Return where
                 End Get
@@ -2834,7 +2834,7 @@ Public MustInherit Class _FechaApur
             Else
                 ' Unlike the TearOffJoinParameter properties, which pass "FechaApur", this new
                 ' condition is created with Nothing in the last argument.
-                joincondition = New JoinCondition(tableColumn, ColumnParameter, "", WhereParameter.Operand.EqualTo, False, Nothing, Nothing)
+                joincondition = New JoinCondition(tableColumn, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
                 Me._joinparameter.AddJoinCondition(joincondition)
             End If
 
@@ -3124,7 +3124,7 @@ Public MustInherit Class _FechaApur
                         ' The table name "FechaApur" is written here as a literal, apart from
                         ' QuerySource. Renaming the table means changing both this literal and
                         ' the constructor.
-                        where = New JoinCondition(ColumnNames.Empresa_fa, Parameters.Empresa_fa, "", WhereParameter.Operand.EqualTo, False, Nothing, _
+                        where = New JoinCondition(ColumnNames.Empresa_fa, Parameters.Empresa_fa, "", WhereParameter.Operand.Equal, False, Nothing, _
                             "FechaApur")
                         _clause.AddJoinCondition(where)
                     End If
@@ -3138,7 +3138,7 @@ Public MustInherit Class _FechaApur
                     If _clause.JoinConditions.ContainsKey(ColumnNames.Mes_fa) Then
                         where = _clause.JoinConditions(ColumnNames.Mes_fa)
                     Else
-                        where = New JoinCondition(ColumnNames.Mes_fa, Parameters.Mes_fa, "", WhereParameter.Operand.EqualTo, False, Nothing, _
+                        where = New JoinCondition(ColumnNames.Mes_fa, Parameters.Mes_fa, "", WhereParameter.Operand.Equal, False, Nothing, _
                             "FechaApur")
                         _clause.AddJoinCondition(where)
                     End If
@@ -3152,7 +3152,7 @@ Public MustInherit Class _FechaApur
                     If _clause.JoinConditions.ContainsKey(ColumnNames.TipoApur_fa) Then
                         where = _clause.JoinConditions(ColumnNames.TipoApur_fa)
                     Else
-                        where = New JoinCondition(ColumnNames.TipoApur_fa, Parameters.TipoApur_fa, "", WhereParameter.Operand.EqualTo, False, Nothing, _
+                        where = New JoinCondition(ColumnNames.TipoApur_fa, Parameters.TipoApur_fa, "", WhereParameter.Operand.Equal, False, Nothing, _
                             "FechaApur")
                         _clause.AddJoinCondition(where)
                     End If
@@ -3166,7 +3166,7 @@ Public MustInherit Class _FechaApur
                     If _clause.JoinConditions.ContainsKey(ColumnNames.Status_fa) Then
                         where = _clause.JoinConditions(ColumnNames.Status_fa)
                     Else
-                        where = New JoinCondition(ColumnNames.Status_fa, Parameters.Status_fa, "", WhereParameter.Operand.EqualTo, False, Nothing, _
+                        where = New JoinCondition(ColumnNames.Status_fa, Parameters.Status_fa, "", WhereParameter.Operand.Equal, False, Nothing, _
                             "FechaApur")
                         _clause.AddJoinCondition(where)
                     End If
@@ -3180,7 +3180,7 @@ Public MustInherit Class _FechaApur
                     If _clause.JoinConditions.ContainsKey(ColumnNames.Quem_fa) Then
                         where = _clause.JoinConditions(ColumnNames.Quem_fa)
                     Else
-                        where = New JoinCondition(ColumnNames.Quem_fa, Parameters.Quem_fa, "", WhereParameter.Operand.EqualTo, False, Nothing, _
+                        where = New JoinCondition(ColumnNames.Quem_fa, Parameters.Quem_fa, "", WhereParameter.Operand.Equal, False, Nothing, _
                             "FechaApur")
                         _clause.AddJoinCondition(where)
                     End If
@@ -3194,7 +3194,7 @@ Public MustInherit Class _FechaApur
                     If _clause.JoinConditions.ContainsKey(ColumnNames.OutDebDI_fa) Then
                         where = _clause.JoinConditions(ColumnNames.OutDebDI_fa)
                     Else
-                        where = New JoinCondition(ColumnNames.OutDebDI_fa, Parameters.OutDebDI_fa, "", WhereParameter.Operand.EqualTo, False, Nothing, _
+                        where = New JoinCondition(ColumnNames.OutDebDI_fa, Parameters.OutDebDI_fa, "", WhereParameter.Operand.Equal, False, Nothing, _
                             "FechaApur")
                         _clause.AddJoinCondition(where)
                     End If
@@ -3208,7 +3208,7 @@ Public MustInherit Class _FechaApur
                     If _clause.JoinConditions.ContainsKey(ColumnNames.EstCreDI_fa) Then
                         where = _clause.JoinConditions(ColumnNames.EstCreDI_fa)
                     Else
-                        where = New JoinCondition(ColumnNames.EstCreDI_fa, Parameters.EstCreDI_fa, "", WhereParameter.Operand.EqualTo, False, Nothing, _
+                        where = New JoinCondition(ColumnNames.EstCreDI_fa, Parameters.EstCreDI_fa, "", WhereParameter.Operand.Equal, False, Nothing, _
                             "FechaApur")
                         _clause.AddJoinCondition(where)
                     End If
@@ -3222,7 +3222,7 @@ Public MustInherit Class _FechaApur
                     If _clause.JoinConditions.ContainsKey(ColumnNames.OutCreCI_fa) Then
                         where = _clause.JoinConditions(ColumnNames.OutCreCI_fa)
                     Else
-                        where = New JoinCondition(ColumnNames.OutCreCI_fa, Parameters.OutCreCI_fa, "", WhereParameter.Operand.EqualTo, False, Nothing, _
+                        where = New JoinCondition(ColumnNames.OutCreCI_fa, Parameters.OutCreCI_fa, "", WhereParameter.Operand.Equal, False, Nothing, _
                             "FechaApur")
                         _clause.AddJoinCondition(where)
                     End If
@@ -3236,7 +3236,7 @@ Public MustInherit Class _FechaApur
                     If _clause.JoinConditions.ContainsKey(ColumnNames.EstDebCI_fa) Then
                         where = _clause.JoinConditions(ColumnNames.EstDebCI_fa)
                     Else
-                        where = New JoinCondition(ColumnNames.EstDebCI_fa, Parameters.EstDebCI_fa, "", WhereParameter.Operand.EqualTo, False, Nothing, _
+                        where = New JoinCondition(ColumnNames.EstDebCI_fa, Parameters.EstDebCI_fa, "", WhereParameter.Operand.Equal, False, Nothing, _
                             "FechaApur")
                         _clause.AddJoinCondition(where)
                     End If
@@ -3250,7 +3250,7 @@ Public MustInherit Class _FechaApur
                     If _clause.JoinConditions.ContainsKey(ColumnNames.DeducAp_fa) Then
                         where = _clause.JoinConditions(ColumnNames.DeducAp_fa)
                     Else
-                        where = New JoinCondition(ColumnNames.DeducAp_fa, Parameters.DeducAp_fa, "", WhereParameter.Operand.EqualTo, False, Nothing, _
+                        where = New JoinCondition(ColumnNames.DeducAp_fa, Parameters.DeducAp_fa, "", WhereParameter.Operand.Equal, False, Nothing, _
                             "FechaApur")
                         _clause.AddJoinCondition(where)
                     End If
@@ -3264,7 +3264,7 @@ Public MustInherit Class _FechaApur
                     If _clause.JoinConditions.ContainsKey(ColumnNames.SaldoTrans_fa) Then
                         where = _clause.JoinConditions(ColumnNames.SaldoTrans_fa)
                     Else
-                        where = New JoinCondition(ColumnNames.SaldoTrans_fa, Parameters.SaldoTrans_fa, "", WhereParameter.Operand.EqualTo, False, Nothing, _
+                        where = New JoinCondition(ColumnNames.SaldoTrans_fa, Parameters.SaldoTrans_fa, "", WhereParameter.Operand.Equal, False, Nothing, _
                             "FechaApur")
                         _clause.AddJoinCondition(where)
                     End If
@@ -3278,7 +3278,7 @@ Public MustInherit Class _FechaApur
                     If _clause.JoinConditions.ContainsKey(ColumnNames.NumRec_fa) Then
                         where = _clause.JoinConditions(ColumnNames.NumRec_fa)
                     Else
-                        where = New JoinCondition(ColumnNames.NumRec_fa, Parameters.NumRec_fa, "", WhereParameter.Operand.EqualTo, False, Nothing, _
+                        where = New JoinCondition(ColumnNames.NumRec_fa, Parameters.NumRec_fa, "", WhereParameter.Operand.Equal, False, Nothing, _
                             "FechaApur")
                         _clause.AddJoinCondition(where)
                     End If
@@ -3292,7 +3292,7 @@ Public MustInherit Class _FechaApur
                     If _clause.JoinConditions.ContainsKey(ColumnNames.DataRec_fa) Then
                         where = _clause.JoinConditions(ColumnNames.DataRec_fa)
                     Else
-                        where = New JoinCondition(ColumnNames.DataRec_fa, Parameters.DataRec_fa, "", WhereParameter.Operand.EqualTo, False, Nothing, _
+                        where = New JoinCondition(ColumnNames.DataRec_fa, Parameters.DataRec_fa, "", WhereParameter.Operand.Equal, False, Nothing, _
                             "FechaApur")
                         _clause.AddJoinCondition(where)
                     End If
@@ -3306,7 +3306,7 @@ Public MustInherit Class _FechaApur
                     If _clause.JoinConditions.ContainsKey(ColumnNames.VlOrgRec_fa) Then
                         where = _clause.JoinConditions(ColumnNames.VlOrgRec_fa)
                     Else
-                        where = New JoinCondition(ColumnNames.VlOrgRec_fa, Parameters.VlOrgRec_fa, "", WhereParameter.Operand.EqualTo, False, Nothing, _
+                        where = New JoinCondition(ColumnNames.VlOrgRec_fa, Parameters.VlOrgRec_fa, "", WhereParameter.Operand.Equal, False, Nothing, _
                             "FechaApur")
                         _clause.AddJoinCondition(where)
                     End If
@@ -3320,7 +3320,7 @@ Public MustInherit Class _FechaApur
                     If _clause.JoinConditions.ContainsKey(ColumnNames.DataEntInf_fa) Then
                         where = _clause.JoinConditions(ColumnNames.DataEntInf_fa)
                     Else
-                        where = New JoinCondition(ColumnNames.DataEntInf_fa, Parameters.DataEntInf_fa, "", WhereParameter.Operand.EqualTo, False, Nothing, _
+                        where = New JoinCondition(ColumnNames.DataEntInf_fa, Parameters.DataEntInf_fa, "", WhereParameter.Operand.Equal, False, Nothing, _
                             "FechaApur")
                         _clause.AddJoinCondition(where)
                     End If
@@ -3334,7 +3334,7 @@ Public MustInherit Class _FechaApur
                     If _clause.JoinConditions.ContainsKey(ColumnNames.LocalEntInf_fa) Then
                         where = _clause.JoinConditions(ColumnNames.LocalEntInf_fa)
                     Else
-                        where = New JoinCondition(ColumnNames.LocalEntInf_fa, Parameters.LocalEntInf_fa, "", WhereParameter.Operand.EqualTo, False, Nothing, _
+                        where = New JoinCondition(ColumnNames.LocalEntInf_fa, Parameters.LocalEntInf_fa, "", WhereParameter.Operand.Equal, False, Nothing, _
                             "FechaApur")
                         _clause.AddJoinCondition(where)
                     End If
@@ -3348,7 +3348,7 @@ Public MustInherit Class _FechaApur
                     If _clause.JoinConditions.ContainsKey(ColumnNames.CodigoObrigacao_fa) Then
                         where = _clause.JoinConditions(ColumnNames.CodigoObrigacao_fa)
                     Else
-                        where = New JoinCondition(ColumnNames.CodigoObrigacao_fa, Parameters.CodigoObrigacao_fa, "", WhereParameter.Operand.EqualTo, False, Nothing, _
+                        where = New JoinCondition(ColumnNames.CodigoObrigacao_fa, Parameters.CodigoObrigacao_fa, "", WhereParameter.Operand.Equal, False, Nothing, _
                             "FechaApur")
                         _clause.AddJoinCondition(where)
                     End If
@@ -3362,7 +3362,7 @@ Public MustInherit Class _FechaApur
                     If _clause.JoinConditions.ContainsKey(ColumnNames.DataVenc_fa) Then
                         where = _clause.JoinConditions(ColumnNames.DataVenc_fa)
                     Else
-                        where = New JoinCondition(ColumnNames.DataVenc_fa, Parameters.DataVenc_fa, "", WhereParameter.Operand.EqualTo, False, Nothing, _
+                        where = New JoinCondition(ColumnNames.DataVenc_fa, Parameters.DataVenc_fa, "", WhereParameter.Operand.Equal, False, Nothing, _
                             "FechaApur")
                         _clause.AddJoinCondition(where)
                     End If
@@ -3376,7 +3376,7 @@ Public MustInherit Class _FechaApur
                     If _clause.JoinConditions.ContainsKey(ColumnNames.NumCimp_fa) Then
                         where = _clause.JoinConditions(ColumnNames.NumCimp_fa)
                     Else
-                        where = New JoinCondition(ColumnNames.NumCimp_fa, Parameters.NumCimp_fa, "", WhereParameter.Operand.EqualTo, False, Nothing, _
+                        where = New JoinCondition(ColumnNames.NumCimp_fa, Parameters.NumCimp_fa, "", WhereParameter.Operand.Equal, False, Nothing, _
                             "FechaApur")
                         _clause.AddJoinCondition(where)
                     End If
@@ -3390,7 +3390,7 @@ Public MustInherit Class _FechaApur
                     If _clause.JoinConditions.ContainsKey(ColumnNames.NumeroProcesso_fa) Then
                         where = _clause.JoinConditions(ColumnNames.NumeroProcesso_fa)
                     Else
-                        where = New JoinCondition(ColumnNames.NumeroProcesso_fa, Parameters.NumeroProcesso_fa, "", WhereParameter.Operand.EqualTo, False, Nothing, _
+                        where = New JoinCondition(ColumnNames.NumeroProcesso_fa, Parameters.NumeroProcesso_fa, "", WhereParameter.Operand.Equal, False, Nothing, _
                             "FechaApur")
                         _clause.AddJoinCondition(where)
                     End If
@@ -3404,7 +3404,7 @@ Public MustInherit Class _FechaApur
                     If _clause.JoinConditions.ContainsKey(ColumnNames.IndicadorOrigemProc_fa) Then
                         where = _clause.JoinConditions(ColumnNames.IndicadorOrigemProc_fa)
                     Else
-                        where = New JoinCondition(ColumnNames.IndicadorOrigemProc_fa, Parameters.IndicadorOrigemProc_fa, "", WhereParameter.Operand.EqualTo, False, Nothing, _
+                        where = New JoinCondition(ColumnNames.IndicadorOrigemProc_fa, Parameters.IndicadorOrigemProc_fa, "", WhereParameter.Operand.Equal, False, Nothing, _
                             "FechaApur")
                         _clause.AddJoinCondition(where)
                     End If
@@ -3418,7 +3418,7 @@ Public MustInherit Class _FechaApur
                     If _clause.JoinConditions.ContainsKey(ColumnNames.DescrProcesso_fa) Then
                         where = _clause.JoinConditions(ColumnNames.DescrProcesso_fa)
                     Else
-                        where = New JoinCondition(ColumnNames.DescrProcesso_fa, Parameters.DescrProcesso_fa, "", WhereParameter.Operand.EqualTo, False, Nothing, _
+                        where = New JoinCondition(ColumnNames.DescrProcesso_fa, Parameters.DescrProcesso_fa, "", WhereParameter.Operand.Equal, False, Nothing, _
                             "FechaApur")
                         _clause.AddJoinCondition(where)
                     End If
@@ -3432,7 +3432,7 @@ Public MustInherit Class _FechaApur
                     If _clause.JoinConditions.ContainsKey(ColumnNames.DescrCompl_fa) Then
                         where = _clause.JoinConditions(ColumnNames.DescrCompl_fa)
                     Else
-                        where = New JoinCondition(ColumnNames.DescrCompl_fa, Parameters.DescrCompl_fa, "", WhereParameter.Operand.EqualTo, False, Nothing, _
+                        where = New JoinCondition(ColumnNames.DescrCompl_fa, Parameters.DescrCompl_fa, "", WhereParameter.Operand.Equal, False, Nothing, _
                             "FechaApur")
                         _clause.AddJoinCondition(where)
                     End If
@@ -3446,7 +3446,7 @@ Public MustInherit Class _FechaApur
                     If _clause.JoinConditions.ContainsKey(ColumnNames.OutDebDoc_fa) Then
                         where = _clause.JoinConditions(ColumnNames.OutDebDoc_fa)
                     Else
-                        where = New JoinCondition(ColumnNames.OutDebDoc_fa, Parameters.OutDebDoc_fa, "", WhereParameter.Operand.EqualTo, False, Nothing, _
+                        where = New JoinCondition(ColumnNames.OutDebDoc_fa, Parameters.OutDebDoc_fa, "", WhereParameter.Operand.Equal, False, Nothing, _
                             "FechaApur")
                         _clause.AddJoinCondition(where)
                     End If
@@ -3460,7 +3460,7 @@ Public MustInherit Class _FechaApur
                     If _clause.JoinConditions.ContainsKey(ColumnNames.OutCreDoc_fa) Then
                         where = _clause.JoinConditions(ColumnNames.OutCreDoc_fa)
                     Else
-                        where = New JoinCondition(ColumnNames.OutCreDoc_fa, Parameters.OutCreDoc_fa, "", WhereParameter.Operand.EqualTo, False, Nothing, _
+                        where = New JoinCondition(ColumnNames.OutCreDoc_fa, Parameters.OutCreDoc_fa, "", WhereParameter.Operand.Equal, False, Nothing, _
                             "FechaApur")
                         _clause.AddJoinCondition(where)
                     End If

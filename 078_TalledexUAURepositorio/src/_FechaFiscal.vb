@@ -772,7 +772,7 @@ Public MustInherit Class _FechaFiscal
                 Get
                     ' Every access creates and registers a new parameter, so reading this
                     ' property twice adds two conditions on Empresa_Fef.
-                    Dim where As WhereParameter = New WhereParameter(ColumnNames.Empresa_Fef, _FechaFiscal.Parameters.Empresa_Fef, WhereParameter.Operand.EQ)
+                    Dim where As WhereParameter = New WhereParameter(ColumnNames.Empresa_Fef, _FechaFiscal.Parameters.Empresa_Fef, WhereParameter.Operand.Equal)
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
                     Return where
                 End Get
@@ -780,7 +780,7 @@ Public MustInherit Class _FechaFiscal
 
             Public ReadOnly Property Tipo_Fef() As WhereParameter
                 Get
-                    Dim where As WhereParameter = New WhereParameter(ColumnNames.Tipo_Fef, _FechaFiscal.Parameters.Tipo_Fef, WhereParameter.Operand.EQ)
+                    Dim where As WhereParameter = New WhereParameter(ColumnNames.Tipo_Fef, _FechaFiscal.Parameters.Tipo_Fef, WhereParameter.Operand.Equal)
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
                     Return where
                 End Get
@@ -788,7 +788,7 @@ Public MustInherit Class _FechaFiscal
 
             Public ReadOnly Property Data_Fef() As WhereParameter
                 Get
-                    Dim where As WhereParameter = New WhereParameter(ColumnNames.Data_Fef, _FechaFiscal.Parameters.Data_Fef, WhereParameter.Operand.EQ)
+                    Dim where As WhereParameter = New WhereParameter(ColumnNames.Data_Fef, _FechaFiscal.Parameters.Data_Fef, WhereParameter.Operand.Equal)
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
                     Return where
                 End Get
@@ -796,7 +796,7 @@ Public MustInherit Class _FechaFiscal
 
             Public ReadOnly Property Status_Fef() As WhereParameter
                 Get
-                    Dim where As WhereParameter = New WhereParameter(ColumnNames.Status_Fef, _FechaFiscal.Parameters.Status_Fef, WhereParameter.Operand.EQ)
+                    Dim where As WhereParameter = New WhereParameter(ColumnNames.Status_Fef, _FechaFiscal.Parameters.Status_Fef, WhereParameter.Operand.Equal)
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
                     Return where
                 End Get
@@ -804,7 +804,7 @@ Public MustInherit Class _FechaFiscal
 
             Public ReadOnly Property Anexos_Fef() As WhereParameter
                 Get
-                    Dim where As WhereParameter = New WhereParameter(ColumnNames.Anexos_Fef, _FechaFiscal.Parameters.Anexos_Fef, WhereParameter.Operand.EQ)
+                    Dim where As WhereParameter = New WhereParameter(ColumnNames.Anexos_Fef, _FechaFiscal.Parameters.Anexos_Fef, WhereParameter.Operand.Equal)
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
                     Return where
                 End Get
@@ -812,7 +812,7 @@ Public MustInherit Class _FechaFiscal
 
             Public ReadOnly Property ContabilSocietario_fef() As WhereParameter
                 Get
-                    Dim where As WhereParameter = New WhereParameter(ColumnNames.ContabilSocietario_fef, _FechaFiscal.Parameters.ContabilSocietario_fef, WhereParameter.Operand.EQ)
+                    Dim where As WhereParameter = New WhereParameter(ColumnNames.ContabilSocietario_fef, _FechaFiscal.Parameters.ContabilSocietario_fef, WhereParameter.Operand.Equal)
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
                     Return where
                 End Get
@@ -820,7 +820,7 @@ Public MustInherit Class _FechaFiscal
 
             Public ReadOnly Property EncerramentoAtividade_fef() As WhereParameter
                 Get
-                    Dim where As WhereParameter = New WhereParameter(ColumnNames.EncerramentoAtividade_fef, _FechaFiscal.Parameters.EncerramentoAtividade_fef, WhereParameter.Operand.EQ)
+                    Dim where As WhereParameter = New WhereParameter(ColumnNames.EncerramentoAtividade_fef, _FechaFiscal.Parameters.EncerramentoAtividade_fef, WhereParameter.Operand.Equal)
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
                     Return where
                 End Get
@@ -828,7 +828,7 @@ Public MustInherit Class _FechaFiscal
 
             Public ReadOnly Property ApuracaoContabil_Fef() As WhereParameter
                 Get
-                    Dim where As WhereParameter = New WhereParameter(ColumnNames.ApuracaoContabil_Fef, _FechaFiscal.Parameters.ApuracaoContabil_Fef, WhereParameter.Operand.EQ)
+                    Dim where As WhereParameter = New WhereParameter(ColumnNames.ApuracaoContabil_Fef, _FechaFiscal.Parameters.ApuracaoContabil_Fef, WhereParameter.Operand.Equal)
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
                     Return where
                 End Get
@@ -836,7 +836,7 @@ Public MustInherit Class _FechaFiscal
 
             Public ReadOnly Property DataEncerramentoAtividade_Fef() As WhereParameter
                 Get
-                    Dim where As WhereParameter = New WhereParameter(ColumnNames.DataEncerramentoAtividade_Fef, _FechaFiscal.Parameters.DataEncerramentoAtividade_Fef, WhereParameter.Operand.EQ)
+                    Dim where As WhereParameter = New WhereParameter(ColumnNames.DataEncerramentoAtividade_Fef, _FechaFiscal.Parameters.DataEncerramentoAtividade_Fef, WhereParameter.Operand.Equal)
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
                     Return where
                 End Get
@@ -1371,7 +1371,7 @@ Public MustInherit Class _FechaFiscal
                     If Me._clause.JoinConditions.ContainsKey(ColumnNames.Empresa_Fef) Then
                         where = Me._clause.JoinConditions(ColumnNames.Empresa_Fef)
                     Else
-                        where = New JoinCondition(ColumnNames.Empresa_Fef, _FechaFiscal.Parameters.Empresa_Fef, "", WhereParameter.Operand.EQ, False, Nothing, "FechaFiscal")
+                        where = New JoinCondition(ColumnNames.Empresa_Fef, _FechaFiscal.Parameters.Empresa_Fef, "", WhereParameter.Operand.Equal, False, Nothing, "FechaFiscal")
                         Me._clause.AddJoinCondition(where)
                     End If
                     Return where
@@ -1384,7 +1384,7 @@ Public MustInherit Class _FechaFiscal
                     If Me._clause.JoinConditions.ContainsKey(ColumnNames.Tipo_Fef) Then
                         where = Me._clause.JoinConditions(ColumnNames.Tipo_Fef)
                     Else
-                        where = New JoinCondition(ColumnNames.Tipo_Fef, _FechaFiscal.Parameters.Tipo_Fef, "", WhereParameter.Operand.EQ, False, Nothing, "FechaFiscal")
+                        where = New JoinCondition(ColumnNames.Tipo_Fef, _FechaFiscal.Parameters.Tipo_Fef, "", WhereParameter.Operand.Equal, False, Nothing, "FechaFiscal")
                         Me._clause.AddJoinCondition(where)
                     End If
                     Return where
@@ -1397,7 +1397,7 @@ Public MustInherit Class _FechaFiscal
                     If Me._clause.JoinConditions.ContainsKey(ColumnNames.Data_Fef) Then
                         where = Me._clause.JoinConditions(ColumnNames.Data_Fef)
                     Else
-                        where = New JoinCondition(ColumnNames.Data_Fef, _FechaFiscal.Parameters.Data_Fef, "", WhereParameter.Operand.EQ, False, Nothing, "FechaFiscal")
+                        where = New JoinCondition(ColumnNames.Data_Fef, _FechaFiscal.Parameters.Data_Fef, "", WhereParameter.Operand.Equal, False, Nothing, "FechaFiscal")
                         Me._clause.AddJoinCondition(where)
                     End If
                     Return where
@@ -1410,7 +1410,7 @@ Public MustInherit Class _FechaFiscal
                     If Me._clause.JoinConditions.ContainsKey(ColumnNames.Status_Fef) Then
                         where = Me._clause.JoinConditions(ColumnNames.Status_Fef)
                     Else
-                        where = New JoinCondition(ColumnNames.Status_Fef, _FechaFiscal.Parameters.Status_Fef, "", WhereParameter.Operand.EQ, False, Nothing, "FechaFiscal")
+                        where = New JoinCondition(ColumnNames.Status_Fef, _FechaFiscal.Parameters.Status_Fef, "", WhereParameter.Operand.Equal, False, Nothing, "FechaFiscal")
                         Me._clause.AddJoinCondition(where)
                     End If
                     Return where
@@ -1423,7 +1423,7 @@ Public MustInherit Class _FechaFiscal
                     If Me._clause.JoinConditions.ContainsKey(ColumnNames.Anexos_Fef) Then
                         where = Me._clause.JoinConditions(ColumnNames.Anexos_Fef)
                     Else
-                        where = New JoinCondition(ColumnNames.Anexos_Fef, _FechaFiscal.Parameters.Anexos_Fef, "", WhereParameter.Operand.EQ, False, Nothing, "FechaFiscal")
+                        where = New JoinCondition(ColumnNames.Anexos_Fef, _FechaFiscal.Parameters.Anexos_Fef, "", WhereParameter.Operand.Equal, False, Nothing, "FechaFiscal")
                         Me._clause.AddJoinCondition(where)
                     End If
                     Return where
@@ -1436,7 +1436,7 @@ Public MustInherit Class _FechaFiscal
                     If Me._clause.JoinConditions.ContainsKey(ColumnNames.ContabilSocietario_fef) Then
                         where = Me._clause.JoinConditions(ColumnNames.ContabilSocietario_fef)
                     Else
-                        where = New JoinCondition(ColumnNames.ContabilSocietario_fef, _FechaFiscal.Parameters.ContabilSocietario_fef, "", WhereParameter.Operand.EQ, False, Nothing, "FechaFiscal")
+                        where = New JoinCondition(ColumnNames.ContabilSocietario_fef, _FechaFiscal.Parameters.ContabilSocietario_fef, "", WhereParameter.Operand.Equal, False, Nothing, "FechaFiscal")
                         Me._clause.AddJoinCondition(where)
                     End If
                     Return where
@@ -1449,7 +1449,7 @@ Public MustInherit Class _FechaFiscal
                     If Me._clause.JoinConditions.ContainsKey(ColumnNames.EncerramentoAtividade_fef) Then
                         where = Me._clause.JoinConditions(ColumnNames.EncerramentoAtividade_fef)
                     Else
-                        where = New JoinCondition(ColumnNames.EncerramentoAtividade_fef, _FechaFiscal.Parameters.EncerramentoAtividade_fef, "", WhereParameter.Operand.EQ, False, Nothing, "FechaFiscal")
+                        where = New JoinCondition(ColumnNames.EncerramentoAtividade_fef, _FechaFiscal.Parameters.EncerramentoAtividade_fef, "", WhereParameter.Operand.Equal, False, Nothing, "FechaFiscal")
                         Me._clause.AddJoinCondition(where)
                     End If
                     Return where
@@ -1462,7 +1462,7 @@ Public MustInherit Class _FechaFiscal
                     If Me._clause.JoinConditions.ContainsKey(ColumnNames.ApuracaoContabil_Fef) Then
                         where = Me._clause.JoinConditions(ColumnNames.ApuracaoContabil_Fef)
                     Else
-                        where = New JoinCondition(ColumnNames.ApuracaoContabil_Fef, _FechaFiscal.Parameters.ApuracaoContabil_Fef, "", WhereParameter.Operand.EQ, False, Nothing, "FechaFiscal")
+                        where = New JoinCondition(ColumnNames.ApuracaoContabil_Fef, _FechaFiscal.Parameters.ApuracaoContabil_Fef, "", WhereParameter.Operand.Equal, False, Nothing, "FechaFiscal")
                         Me._clause.AddJoinCondition(where)
                     End If
                     Return where
@@ -1475,7 +1475,7 @@ Public MustInherit Class _FechaFiscal
                     If Me._clause.JoinConditions.ContainsKey(ColumnNames.DataEncerramentoAtividade_Fef) Then
                         where = Me._clause.JoinConditions(ColumnNames.DataEncerramentoAtividade_Fef)
                     Else
-                        where = New JoinCondition(ColumnNames.DataEncerramentoAtividade_Fef, _FechaFiscal.Parameters.DataEncerramentoAtividade_Fef, "", WhereParameter.Operand.EQ, False, Nothing, "FechaFiscal")
+                        where = New JoinCondition(ColumnNames.DataEncerramentoAtividade_Fef, _FechaFiscal.Parameters.DataEncerramentoAtividade_Fef, "", WhereParameter.Operand.Equal, False, Nothing, "FechaFiscal")
                         Me._clause.AddJoinCondition(where)
                     End If
                     Return where

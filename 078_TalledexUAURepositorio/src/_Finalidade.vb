@@ -581,7 +581,6 @@ Public MustInherit Class _Finalidade
        ''' Exposes the ColumnNames constants as instance properties, because COM clients see the
        ''' instance members of a ComClass but not Const or Shared members.
        ''' </summary>
-       <System.Runtime.InteropServices.ClassInterface(System.Runtime.InteropServices.ClassInterfaceType.None)> _
        <Microsoft.VisualBasic.ComClass()> _
        Public Class FinalidadeColumnNames
 

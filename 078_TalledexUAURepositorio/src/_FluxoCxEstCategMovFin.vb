@@ -349,49 +349,49 @@ Public MustInherit Class _FluxoCxEstCategMovFin
             ''' </summary>
             Public ReadOnly Property Num_fcc() As WhereParameter
                 Get
-                    Dim where As WhereParameter = New WhereParameter(ColumnNames.Num_fcc, Parameters.Num_fcc, WhereParameter.Operand.AND_)
+                    Dim where As WhereParameter = New WhereParameter(ColumnNames.Num_fcc, Parameters.Num_fcc, WhereParameter.Operand.Equal)
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
                     Return where
                 End Get
             End Property
             Public ReadOnly Property CategMovFin_fcc() As WhereParameter
                 Get
-                    Dim where As WhereParameter = New WhereParameter(ColumnNames.CategMovFin_fcc, Parameters.CategMovFin_fcc, WhereParameter.Operand.AND_)
+                    Dim where As WhereParameter = New WhereParameter(ColumnNames.CategMovFin_fcc, Parameters.CategMovFin_fcc, WhereParameter.Operand.Equal)
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
                     Return where
                 End Get
             End Property
             Public ReadOnly Property NumLayout_fcc() As WhereParameter
                 Get
-                    Dim where As WhereParameter = New WhereParameter(ColumnNames.NumLayout_fcc, Parameters.NumLayout_fcc, WhereParameter.Operand.AND_)
+                    Dim where As WhereParameter = New WhereParameter(ColumnNames.NumLayout_fcc, Parameters.NumLayout_fcc, WhereParameter.Operand.Equal)
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
                     Return where
                 End Get
             End Property
             Public ReadOnly Property Item_fcc() As WhereParameter
                 Get
-                    Dim where As WhereParameter = New WhereParameter(ColumnNames.Item_fcc, Parameters.Item_fcc, WhereParameter.Operand.AND_)
+                    Dim where As WhereParameter = New WhereParameter(ColumnNames.Item_fcc, Parameters.Item_fcc, WhereParameter.Operand.Equal)
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
                     Return where
                 End Get
             End Property
             Public ReadOnly Property UsrCad_fcc() As WhereParameter
                 Get
-                    Dim where As WhereParameter = New WhereParameter(ColumnNames.UsrCad_fcc, Parameters.UsrCad_fcc, WhereParameter.Operand.AND_)
+                    Dim where As WhereParameter = New WhereParameter(ColumnNames.UsrCad_fcc, Parameters.UsrCad_fcc, WhereParameter.Operand.Equal)
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
                     Return where
                 End Get
             End Property
             Public ReadOnly Property DataCad_fcc() As WhereParameter
                 Get
-                    Dim where As WhereParameter = New WhereParameter(ColumnNames.DataCad_fcc, Parameters.DataCad_fcc, WhereParameter.Operand.AND_)
+                    Dim where As WhereParameter = New WhereParameter(ColumnNames.DataCad_fcc, Parameters.DataCad_fcc, WhereParameter.Operand.Equal)
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
                     Return where
                 End Get
             End Property
             Public ReadOnly Property Ordem_fcc() As WhereParameter
                 Get
-                    Dim where As WhereParameter = New WhereParameter(ColumnNames.Ordem_fcc, Parameters.Ordem_fcc, WhereParameter.Operand.AND_)
+                    Dim where As WhereParameter = New WhereParameter(ColumnNames.Ordem_fcc, Parameters.Ordem_fcc, WhereParameter.Operand.Equal)
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
                     Return where
                 End Get
@@ -728,7 +728,7 @@ Public MustInherit Class _FluxoCxEstCategMovFin
             If Me._joinparameter.JoinConditions.ContainsKey(fromColumn) Then
                 join = Me._joinparameter.JoinConditions(fromColumn)
             Else
-                join = New JoinCondition(fromColumn, ColumnParameter, "", WhereParameter.Operand.AND_, False, Nothing, Nothing)
+                join = New JoinCondition(fromColumn, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
                 Me._joinparameter.AddJoinCondition(join)
             End If
 
@@ -827,7 +827,7 @@ Public MustInherit Class _FluxoCxEstCategMovFin
                     If Me._clause.JoinConditions.ContainsKey("Num_fcc") Then
                         Join = Me._clause.JoinConditions("Num_fcc")
                     Else
-                        Join = New JoinCondition(ColumnNames.Num_fcc, Parameters.Num_fcc, "", WhereParameter.Operand.AND_, False, Nothing, "FluxoCxEstCategMovFin")
+                        Join = New JoinCondition(ColumnNames.Num_fcc, Parameters.Num_fcc, "", WhereParameter.Operand.Equal, False, Nothing, "FluxoCxEstCategMovFin")
                         Me._clause.AddJoinCondition(Join)
                     End If
 
@@ -841,7 +841,7 @@ Public MustInherit Class _FluxoCxEstCategMovFin
                     If Me._clause.JoinConditions.ContainsKey("CategMovFin_fcc") Then
                         Join = Me._clause.JoinConditions("CategMovFin_fcc")
                     Else
-                        Join = New JoinCondition(ColumnNames.CategMovFin_fcc, Parameters.CategMovFin_fcc, "", WhereParameter.Operand.AND_, False, Nothing, "FluxoCxEstCategMovFin")
+                        Join = New JoinCondition(ColumnNames.CategMovFin_fcc, Parameters.CategMovFin_fcc, "", WhereParameter.Operand.Equal, False, Nothing, "FluxoCxEstCategMovFin")
                         Me._clause.AddJoinCondition(Join)
                     End If
 
@@ -855,7 +855,7 @@ Public MustInherit Class _FluxoCxEstCategMovFin
                     If Me._clause.JoinConditions.ContainsKey("NumLayout_fcc") Then
                         Join = Me._clause.JoinConditions("NumLayout_fcc")
                     Else
-                        Join = New JoinCondition(ColumnNames.NumLayout_fcc, Parameters.NumLayout_fcc, "", WhereParameter.Operand.AND_, False, Nothing, "FluxoCxEstCategMovFin")
+                        Join = New JoinCondition(ColumnNames.NumLayout_fcc, Parameters.NumLayout_fcc, "", WhereParameter.Operand.Equal, False, Nothing, "FluxoCxEstCategMovFin")
                         Me._clause.AddJoinCondition(Join)
                     End If
 
@@ -869,7 +869,7 @@ Public MustInherit Class _FluxoCxEstCategMovFin
                     If Me._clause.JoinConditions.ContainsKey("Item_fcc") Then
                         Join = Me._clause.JoinConditions("Item_fcc")
                     Else
-                        Join = New JoinCondition(ColumnNames.Item_fcc, Parameters.Item_fcc, "", WhereParameter.Operand.AND_, False, Nothing, "FluxoCxEstCategMovFin")
+                        Join = New JoinCondition(ColumnNames.Item_fcc, Parameters.Item_fcc, "", WhereParameter.Operand.Equal, False, Nothing, "FluxoCxEstCategMovFin")
                         Me._clause.AddJoinCondition(Join)
                     End If
 
@@ -883,7 +883,7 @@ Public MustInherit Class _FluxoCxEstCategMovFin
                     If Me._clause.JoinConditions.ContainsKey("UsrCad_fcc") Then
                         Join = Me._clause.JoinConditions("UsrCad_fcc")
                     Else
-                        Join = New JoinCondition(ColumnNames.UsrCad_fcc, Parameters.UsrCad_fcc, "", WhereParameter.Operand.AND_, False, Nothing, "FluxoCxEstCategMovFin")
+                        Join = New JoinCondition(ColumnNames.UsrCad_fcc, Parameters.UsrCad_fcc, "", WhereParameter.Operand.Equal, False, Nothing, "FluxoCxEstCategMovFin")
                         Me._clause.AddJoinCondition(Join)
                     End If
 
@@ -897,7 +897,7 @@ Public MustInherit Class _FluxoCxEstCategMovFin
                     If Me._clause.JoinConditions.ContainsKey("DataCad_fcc") Then
                         Join = Me._clause.JoinConditions("DataCad_fcc")
                     Else
-                        Join = New JoinCondition(ColumnNames.DataCad_fcc, Parameters.DataCad_fcc, "", WhereParameter.Operand.AND_, False, Nothing, "FluxoCxEstCategMovFin")
+                        Join = New JoinCondition(ColumnNames.DataCad_fcc, Parameters.DataCad_fcc, "", WhereParameter.Operand.Equal, False, Nothing, "FluxoCxEstCategMovFin")
                         Me._clause.AddJoinCondition(Join)
                     End If
 
@@ -911,7 +911,7 @@ Public MustInherit Class _FluxoCxEstCategMovFin
                     If Me._clause.JoinConditions.ContainsKey("Ordem_fcc") Then
                         Join = Me._clause.JoinConditions("Ordem_fcc")
                     Else
-                        Join = New JoinCondition(ColumnNames.Ordem_fcc, Parameters.Ordem_fcc, "", WhereParameter.Operand.AND_, False, Nothing, "FluxoCxEstCategMovFin")
+                        Join = New JoinCondition(ColumnNames.Ordem_fcc, Parameters.Ordem_fcc, "", WhereParameter.Operand.Equal, False, Nothing, "FluxoCxEstCategMovFin")
                         Me._clause.AddJoinCondition(Join)
                     End If
 

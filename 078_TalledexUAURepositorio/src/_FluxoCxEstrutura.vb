@@ -692,7 +692,6 @@ Public MustInherit Class _FluxoCxEstrutura
 	''' This class exposes the same names as properties for COM callers, since ColumnNames itself is
 	''' marked ComVisible(False).
 	''' </summary>
-	<ClassInterface(ClassInterfaceType.None)> _
 	<ComClass()> _
 	Public Class FluxoCxEstruturaColumnNames
         

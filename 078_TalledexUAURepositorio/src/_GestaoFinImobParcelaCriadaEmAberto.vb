@@ -1341,7 +1341,6 @@ Public MustInherit Class _GestaoFinImobParcelaCriadaEmAberto
     ''' constants, so COM callers reach the names only through these properties. Keep both lists in
     ''' step.
     ''' </summary>
-    <System.Runtime.InteropServices.ClassInterface(System.Runtime.InteropServices.ClassInterfaceType.None)> _
     <Microsoft.VisualBasic.ComClass()> _
     Public Class GestaoFinImobParcelaCriadaEmAbertoColumnNames
 

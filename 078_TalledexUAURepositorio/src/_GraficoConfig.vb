@@ -50,7 +50,7 @@ Public MustInherit Class _GraficoConfig
 			''' </summary>
 			Public ReadOnly Property NumEtc_gfc() As WhereParameter
 				Get
-					Dim where As WhereParameter = New WhereParameter(ColumnNames.NumEtc_gfc, Parameters.NumEtc_gfc, WhereParameter.Operand.AND_Nenhum)
+					Dim where As WhereParameter = New WhereParameter(ColumnNames.NumEtc_gfc, Parameters.NumEtc_gfc, WhereParameter.Operand.Equal)
 					Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
 					Return where
 				End Get
@@ -58,7 +58,7 @@ Public MustInherit Class _GraficoConfig
 
 			Public ReadOnly Property NumCons_gfc() As WhereParameter
 				Get
-					Dim where As WhereParameter = New WhereParameter(ColumnNames.NumCons_gfc, Parameters.NumCons_gfc, WhereParameter.Operand.AND_Nenhum)
+					Dim where As WhereParameter = New WhereParameter(ColumnNames.NumCons_gfc, Parameters.NumCons_gfc, WhereParameter.Operand.Equal)
 					Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
 					Return where
 				End Get
@@ -66,7 +66,7 @@ Public MustInherit Class _GraficoConfig
 
 			Public ReadOnly Property NumEcg_gfc() As WhereParameter
 				Get
-					Dim where As WhereParameter = New WhereParameter(ColumnNames.NumEcg_gfc, Parameters.NumEcg_gfc, WhereParameter.Operand.AND_Nenhum)
+					Dim where As WhereParameter = New WhereParameter(ColumnNames.NumEcg_gfc, Parameters.NumEcg_gfc, WhereParameter.Operand.Equal)
 					Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
 					Return where
 				End Get
@@ -74,7 +74,7 @@ Public MustInherit Class _GraficoConfig
 
 			Public ReadOnly Property EixoX_gfc() As WhereParameter
 				Get
-					Dim where As WhereParameter = New WhereParameter(ColumnNames.EixoX_gfc, Parameters.EixoX_gfc, WhereParameter.Operand.AND_Nenhum)
+					Dim where As WhereParameter = New WhereParameter(ColumnNames.EixoX_gfc, Parameters.EixoX_gfc, WhereParameter.Operand.Equal)
 					Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
 					Return where
 				End Get
@@ -82,7 +82,7 @@ Public MustInherit Class _GraficoConfig
 
 			Public ReadOnly Property EixoY_gfc() As WhereParameter
 				Get
-					Dim where As WhereParameter = New WhereParameter(ColumnNames.EixoY_gfc, Parameters.EixoY_gfc, WhereParameter.Operand.AND_Nenhum)
+					Dim where As WhereParameter = New WhereParameter(ColumnNames.EixoY_gfc, Parameters.EixoY_gfc, WhereParameter.Operand.Equal)
 					Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
 					Return where
 				End Get
@@ -90,7 +90,7 @@ Public MustInherit Class _GraficoConfig
 
 			Public ReadOnly Property EixoValor_gfc() As WhereParameter
 				Get
-					Dim where As WhereParameter = New WhereParameter(ColumnNames.EixoValor_gfc, Parameters.EixoValor_gfc, WhereParameter.Operand.AND_Nenhum)
+					Dim where As WhereParameter = New WhereParameter(ColumnNames.EixoValor_gfc, Parameters.EixoValor_gfc, WhereParameter.Operand.Equal)
 					Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
 					Return where
 				End Get
@@ -98,7 +98,7 @@ Public MustInherit Class _GraficoConfig
 
 			Public ReadOnly Property IntExtCons_gfc() As WhereParameter
 				Get
-					Dim where As WhereParameter = New WhereParameter(ColumnNames.IntExtCons_gfc, Parameters.IntExtCons_gfc, WhereParameter.Operand.AND_Nenhum)
+					Dim where As WhereParameter = New WhereParameter(ColumnNames.IntExtCons_gfc, Parameters.IntExtCons_gfc, WhereParameter.Operand.Equal)
 					Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
 					Return where
 				End Get
@@ -106,7 +106,7 @@ Public MustInherit Class _GraficoConfig
 
 			Public ReadOnly Property IntExtEstrut_gfc() As WhereParameter
 				Get
-					Dim where As WhereParameter = New WhereParameter(ColumnNames.IntExtEstrut_gfc, Parameters.IntExtEstrut_gfc, WhereParameter.Operand.AND_Nenhum)
+					Dim where As WhereParameter = New WhereParameter(ColumnNames.IntExtEstrut_gfc, Parameters.IntExtEstrut_gfc, WhereParameter.Operand.Equal)
 					Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
 					Return where
 				End Get
@@ -114,7 +114,7 @@ Public MustInherit Class _GraficoConfig
 
 			Public ReadOnly Property Titulo_gfc() As WhereParameter
 				Get
-					Dim where As WhereParameter = New WhereParameter(ColumnNames.Titulo_gfc, Parameters.Titulo_gfc, WhereParameter.Operand.AND_Nenhum)
+					Dim where As WhereParameter = New WhereParameter(ColumnNames.Titulo_gfc, Parameters.Titulo_gfc, WhereParameter.Operand.Equal)
 					Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
 					Return where
 				End Get
@@ -1263,7 +1263,7 @@ Public MustInherit Class _GraficoConfig
 			If _joinparameter.JoinConditions.ContainsKey(columnOfJoinedModel) Then
 				Return _joinparameter.JoinConditions(columnOfJoinedModel)
 			Else
-				Dim where As JoinCondition = New JoinCondition(columnOfJoinedModel, ColumnParameter, "", WhereParameter.Operand.AND_Nenhum, False, Nothing, Nothing)
+				Dim where As JoinCondition = New JoinCondition(columnOfJoinedModel, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
 				_joinparameter.AddJoinCondition(where)
 				Return where
 			End If
@@ -1377,7 +1377,7 @@ Public MustInherit Class _GraficoConfig
 					Else
 						' The last argument names this table, "GraficoConfig", as the source of
 						' the condition.
-						where = New JoinCondition(ColumnNames.NumEtc_gfc, Parameters.NumEtc_gfc, "", WhereParameter.Operand.AND_Nenhum, False, Nothing, "GraficoConfig")
+						where = New JoinCondition(ColumnNames.NumEtc_gfc, Parameters.NumEtc_gfc, "", WhereParameter.Operand.Equal, False, Nothing, "GraficoConfig")
 						_clause.AddJoinCondition(where)
 					End If
 					Return where
@@ -1390,7 +1390,7 @@ Public MustInherit Class _GraficoConfig
 					If _clause.JoinConditions.ContainsKey(ColumnNames.NumCons_gfc) Then
 						where = _clause.JoinConditions(ColumnNames.NumCons_gfc)
 					Else
-						where = New JoinCondition(ColumnNames.NumCons_gfc, Parameters.NumCons_gfc, "", WhereParameter.Operand.AND_Nenhum, False, Nothing, "GraficoConfig")
+						where = New JoinCondition(ColumnNames.NumCons_gfc, Parameters.NumCons_gfc, "", WhereParameter.Operand.Equal, False, Nothing, "GraficoConfig")
 						_clause.AddJoinCondition(where)
 					End If
 					Return where
@@ -1403,7 +1403,7 @@ Public MustInherit Class _GraficoConfig
 					If _clause.JoinConditions.ContainsKey(ColumnNames.NumEcg_gfc) Then
 						where = _clause.JoinConditions(ColumnNames.NumEcg_gfc)
 					Else
-						where = New JoinCondition(ColumnNames.NumEcg_gfc, Parameters.NumEcg_gfc, "", WhereParameter.Operand.AND_Nenhum, False, Nothing, "GraficoConfig")
+						where = New JoinCondition(ColumnNames.NumEcg_gfc, Parameters.NumEcg_gfc, "", WhereParameter.Operand.Equal, False, Nothing, "GraficoConfig")
 						_clause.AddJoinCondition(where)
 					End If
 					Return where
@@ -1416,7 +1416,7 @@ Public MustInherit Class _GraficoConfig
 					If _clause.JoinConditions.ContainsKey(ColumnNames.EixoX_gfc) Then
 						where = _clause.JoinConditions(ColumnNames.EixoX_gfc)
 					Else
-						where = New JoinCondition(ColumnNames.EixoX_gfc, Parameters.EixoX_gfc, "", WhereParameter.Operand.AND_Nenhum, False, Nothing, "GraficoConfig")
+						where = New JoinCondition(ColumnNames.EixoX_gfc, Parameters.EixoX_gfc, "", WhereParameter.Operand.Equal, False, Nothing, "GraficoConfig")
 						_clause.AddJoinCondition(where)
 					End If
 					Return where
@@ -1429,7 +1429,7 @@ Public MustInherit Class _GraficoConfig
 					If _clause.JoinConditions.ContainsKey(ColumnNames.EixoY_gfc) Then
 						where = _clause.JoinConditions(ColumnNames.EixoY_gfc)
 					Else
-						where = New JoinCondition(ColumnNames.EixoY_gfc, Parameters.EixoY_gfc, "", WhereParameter.Operand.AND_Nenhum, False, Nothing, "GraficoConfig")
+						where = New JoinCondition(ColumnNames.EixoY_gfc, Parameters.EixoY_gfc, "", WhereParameter.Operand.Equal, False, Nothing, "GraficoConfig")
 						_clause.AddJoinCondition(where)
 					End If
 					Return where
@@ -1442,7 +1442,7 @@ Public MustInherit Class _GraficoConfig
 					If _clause.JoinConditions.ContainsKey(ColumnNames.EixoValor_gfc) Then
 						where = _clause.JoinConditions(ColumnNames.EixoValor_gfc)
 					Else
-						where = New JoinCondition(ColumnNames.EixoValor_gfc, Parameters.EixoValor_gfc, "", WhereParameter.Operand.AND_Nenhum, False, Nothing, "GraficoConfig")
+						where = New JoinCondition(ColumnNames.EixoValor_gfc, Parameters.EixoValor_gfc, "", WhereParameter.Operand.Equal, False, Nothing, "GraficoConfig")
 						_clause.AddJoinCondition(where)
 					End If
 					Return where
@@ -1455,7 +1455,7 @@ Public MustInherit Class _GraficoConfig
 					If _clause.JoinConditions.ContainsKey(ColumnNames.IntExtCons_gfc) Then
 						where = _clause.JoinConditions(ColumnNames.IntExtCons_gfc)
 					Else
-						where = New JoinCondition(ColumnNames.IntExtCons_gfc, Parameters.IntExtCons_gfc, "", WhereParameter.Operand.AND_Nenhum, False, Nothing, "GraficoConfig")
+						where = New JoinCondition(ColumnNames.IntExtCons_gfc, Parameters.IntExtCons_gfc, "", WhereParameter.Operand.Equal, False, Nothing, "GraficoConfig")
 						_clause.AddJoinCondition(where)
 					End If
 					Return where
@@ -1468,7 +1468,7 @@ Public MustInherit Class _GraficoConfig
 					If _clause.JoinConditions.ContainsKey(ColumnNames.IntExtEstrut_gfc) Then
 						where = _clause.JoinConditions(ColumnNames.IntExtEstrut_gfc)
 					Else
-						where = New JoinCondition(ColumnNames.IntExtEstrut_gfc, Parameters.IntExtEstrut_gfc, "", WhereParameter.Operand.AND_Nenhum, False, Nothing, "GraficoConfig")
+						where = New JoinCondition(ColumnNames.IntExtEstrut_gfc, Parameters.IntExtEstrut_gfc, "", WhereParameter.Operand.Equal, False, Nothing, "GraficoConfig")
 						_clause.AddJoinCondition(where)
 					End If
 					Return where
@@ -1481,7 +1481,7 @@ Public MustInherit Class _GraficoConfig
 					If _clause.JoinConditions.ContainsKey(ColumnNames.Titulo_gfc) Then
 						where = _clause.JoinConditions(ColumnNames.Titulo_gfc)
 					Else
-						where = New JoinCondition(ColumnNames.Titulo_gfc, Parameters.Titulo_gfc, "", WhereParameter.Operand.AND_Nenhum, False, Nothing, "GraficoConfig")
+						where = New JoinCondition(ColumnNames.Titulo_gfc, Parameters.Titulo_gfc, "", WhereParameter.Operand.Equal, False, Nothing, "GraficoConfig")
 						_clause.AddJoinCondition(where)
 					End If
 					Return where

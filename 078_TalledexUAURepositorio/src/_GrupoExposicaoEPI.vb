@@ -553,7 +553,6 @@ End Function
     ''' COM-facing copy of the column names. .NET callers use the ColumnNames constants, which are
     ''' hidden from COM.
     ''' </summary>
-    <ClassInterface(ClassInterfaceType.None)> _
     <ComClass()> _
     Public Class GrupoExposicaoEPIColumnNames
 

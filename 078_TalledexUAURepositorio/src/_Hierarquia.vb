@@ -559,7 +559,7 @@ Public MustInherit Class _Hierarquia
 				Get
 					' Starts with the _Equal operand, and the condition is registered under this
 					' entity's QuerySource.
-					Dim where As WhereParameter = New WhereParameter(ColumnNames.Cod_hrq, Parameters.Cod_hrq, WhereParameter.Operand._Equal)
+					Dim where As WhereParameter = New WhereParameter(ColumnNames.Cod_hrq, Parameters.Cod_hrq, WhereParameter.Operand.Equal)
 					Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
 					Return where
 				End Get
@@ -567,7 +567,7 @@ Public MustInherit Class _Hierarquia
 
 			Public ReadOnly Property Descr_hrq() As WhereParameter
 				Get
-					Dim where As WhereParameter = New WhereParameter(ColumnNames.Descr_hrq, Parameters.Descr_hrq, WhereParameter.Operand._Equal)
+					Dim where As WhereParameter = New WhereParameter(ColumnNames.Descr_hrq, Parameters.Descr_hrq, WhereParameter.Operand.Equal)
 					Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
 					Return where
 				End Get
@@ -575,7 +575,7 @@ Public MustInherit Class _Hierarquia
 
 			Public ReadOnly Property DataCad_hrq() As WhereParameter
 				Get
-					Dim where As WhereParameter = New WhereParameter(ColumnNames.DataCad_hrq, Parameters.DataCad_hrq, WhereParameter.Operand._Equal)
+					Dim where As WhereParameter = New WhereParameter(ColumnNames.DataCad_hrq, Parameters.DataCad_hrq, WhereParameter.Operand.Equal)
 					Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
 					Return where
 				End Get
@@ -583,7 +583,7 @@ Public MustInherit Class _Hierarquia
 
 			Public ReadOnly Property UsrCad_hrq() As WhereParameter
 				Get
-					Dim where As WhereParameter = New WhereParameter(ColumnNames.UsrCad_hrq, Parameters.UsrCad_hrq, WhereParameter.Operand._Equal)
+					Dim where As WhereParameter = New WhereParameter(ColumnNames.UsrCad_hrq, Parameters.UsrCad_hrq, WhereParameter.Operand.Equal)
 					Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
 					Return where
 				End Get
@@ -591,7 +591,7 @@ Public MustInherit Class _Hierarquia
 
 			Public ReadOnly Property Anexos_hrq() As WhereParameter
 				Get
-					Dim where As WhereParameter = New WhereParameter(ColumnNames.Anexos_hrq, Parameters.Anexos_hrq, WhereParameter.Operand._Equal)
+					Dim where As WhereParameter = New WhereParameter(ColumnNames.Anexos_hrq, Parameters.Anexos_hrq, WhereParameter.Operand.Equal)
 					Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
 					Return where
 				End Get
@@ -599,7 +599,7 @@ Public MustInherit Class _Hierarquia
 
 			Public ReadOnly Property ComCaptador_hrq() As WhereParameter
 				Get
-					Dim where As WhereParameter = New WhereParameter(ColumnNames.ComCaptador_hrq, Parameters.ComCaptador_hrq, WhereParameter.Operand._Equal)
+					Dim where As WhereParameter = New WhereParameter(ColumnNames.ComCaptador_hrq, Parameters.ComCaptador_hrq, WhereParameter.Operand.Equal)
 					Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
 					Return where
 				End Get
@@ -607,7 +607,7 @@ Public MustInherit Class _Hierarquia
 
 			Public ReadOnly Property MultiNiveis_hrq() As WhereParameter
 				Get
-					Dim where As WhereParameter = New WhereParameter(ColumnNames.MultiNiveis_hrq, Parameters.MultiNiveis_hrq, WhereParameter.Operand._Equal)
+					Dim where As WhereParameter = New WhereParameter(ColumnNames.MultiNiveis_hrq, Parameters.MultiNiveis_hrq, WhereParameter.Operand.Equal)
 					Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
 					Return where
 				End Get
@@ -615,7 +615,7 @@ Public MustInherit Class _Hierarquia
 
 			Public ReadOnly Property AtInat_hrq() As WhereParameter
 				Get
-					Dim where As WhereParameter = New WhereParameter(ColumnNames.AtInat_hrq, Parameters.AtInat_hrq, WhereParameter.Operand._Equal)
+					Dim where As WhereParameter = New WhereParameter(ColumnNames.AtInat_hrq, Parameters.AtInat_hrq, WhereParameter.Operand.Equal)
 					Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
 					Return where
 				End Get
@@ -972,7 +972,7 @@ Public MustInherit Class _Hierarquia
 						' The last argument ties the condition to the Hierarquia table. The empty
 						' string and Nothing leave the other side of the condition open for the
 						' caller to fill in.
-						where = New JoinCondition("Cod_hrq", Parameters.Cod_hrq, "", WhereParameter.Operand._Equal, False, Nothing, "Hierarquia")
+						where = New JoinCondition("Cod_hrq", Parameters.Cod_hrq, "", WhereParameter.Operand.Equal, False, Nothing, "Hierarquia")
 						Me._clause.AddJoinCondition(where)
 					End If
 					Return where
@@ -985,7 +985,7 @@ Public MustInherit Class _Hierarquia
 					If (Me._clause.JoinConditions.ContainsKey("Descr_hrq")) Then
 						where = Me._clause.JoinConditions("Descr_hrq")
 					Else
-						where = New JoinCondition("Descr_hrq", Parameters.Descr_hrq, "", WhereParameter.Operand._Equal, False, Nothing, "Hierarquia")
+						where = New JoinCondition("Descr_hrq", Parameters.Descr_hrq, "", WhereParameter.Operand.Equal, False, Nothing, "Hierarquia")
 						Me._clause.AddJoinCondition(where)
 					End If
 					Return where
@@ -998,7 +998,7 @@ Public MustInherit Class _Hierarquia
 					If (Me._clause.JoinConditions.ContainsKey("DataCad_hrq")) Then
 						where = Me._clause.JoinConditions("DataCad_hrq")
 					Else
-						where = New JoinCondition("DataCad_hrq", Parameters.DataCad_hrq, "", WhereParameter.Operand._Equal, False, Nothing, "Hierarquia")
+						where = New JoinCondition("DataCad_hrq", Parameters.DataCad_hrq, "", WhereParameter.Operand.Equal, False, Nothing, "Hierarquia")
 						Me._clause.AddJoinCondition(where)
 					End If
 					Return where
@@ -1011,7 +1011,7 @@ Public MustInherit Class _Hierarquia
 					If (Me._clause.JoinConditions.ContainsKey("UsrCad_hrq")) Then
 						where = Me._clause.JoinConditions("UsrCad_hrq")
 					Else
-						where = New JoinCondition("UsrCad_hrq", Parameters.UsrCad_hrq, "", WhereParameter.Operand._Equal, False, Nothing, "Hierarquia")
+						where = New JoinCondition("UsrCad_hrq", Parameters.UsrCad_hrq, "", WhereParameter.Operand.Equal, False, Nothing, "Hierarquia")
 						Me._clause.AddJoinCondition(where)
 					End If
 					Return where
@@ -1024,7 +1024,7 @@ Public MustInherit Class _Hierarquia
 					If (Me._clause.JoinConditions.ContainsKey("Anexos_hrq")) Then
 						where = Me._clause.JoinConditions("Anexos_hrq")
 					Else
-						where = New JoinCondition("Anexos_hrq", Parameters.Anexos_hrq, "", WhereParameter.Operand._Equal, False, Nothing, "Hierarquia")
+						where = New JoinCondition("Anexos_hrq", Parameters.Anexos_hrq, "", WhereParameter.Operand.Equal, False, Nothing, "Hierarquia")
 						Me._clause.AddJoinCondition(where)
 					End If
 					Return where
@@ -1037,7 +1037,7 @@ Public MustInherit Class _Hierarquia
 					If (Me._clause.JoinConditions.ContainsKey("ComCaptador_hrq")) Then
 						where = Me._clause.JoinConditions("ComCaptador_hrq")
 					Else
-						where = New JoinCondition("ComCaptador_hrq", Parameters.ComCaptador_hrq, "", WhereParameter.Operand._Equal, False, Nothing, "Hierarquia")
+						where = New JoinCondition("ComCaptador_hrq", Parameters.ComCaptador_hrq, "", WhereParameter.Operand.Equal, False, Nothing, "Hierarquia")
 						Me._clause.AddJoinCondition(where)
 					End If
 					Return where
@@ -1050,7 +1050,7 @@ Public MustInherit Class _Hierarquia
 					If (Me._clause.JoinConditions.ContainsKey("MultiNiveis_hrq")) Then
 						where = Me._clause.JoinConditions("MultiNiveis_hrq")
 					Else
-						where = New JoinCondition("MultiNiveis_hrq", Parameters.MultiNiveis_hrq, "", WhereParameter.Operand._Equal, False, Nothing, "Hierarquia")
+						where = New JoinCondition("MultiNiveis_hrq", Parameters.MultiNiveis_hrq, "", WhereParameter.Operand.Equal, False, Nothing, "Hierarquia")
 						Me._clause.AddJoinCondition(where)
 					End If
 					Return where
@@ -1063,7 +1063,7 @@ Public MustInherit Class _Hierarquia
 					If (Me._clause.JoinConditions.ContainsKey("AtInat_hrq")) Then
 						where = Me._clause.JoinConditions("AtInat_hrq")
 					Else
-						where = New JoinCondition("AtInat_hrq", Parameters.AtInat_hrq, "", WhereParameter.Operand._Equal, False, Nothing, "Hierarquia")
+						where = New JoinCondition("AtInat_hrq", Parameters.AtInat_hrq, "", WhereParameter.Operand.Equal, False, Nothing, "Hierarquia")
 						Me._clause.AddJoinCondition(where)
 					End If
 					Return where

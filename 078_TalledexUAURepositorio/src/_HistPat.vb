@@ -1122,7 +1122,7 @@ Public MustInherit Class _HistPat
 			''' </summary>
 			Public ReadOnly Property DataAquis_HistPat() As WhereParameter
 				Get
-					Dim where As WhereParameter = New WhereParameter(ColumnNames.DataAquis_HistPat, Parameters.DataAquis_HistPat, WhereParameter.Operand.EqualTo)
+					Dim where As WhereParameter = New WhereParameter(ColumnNames.DataAquis_HistPat, Parameters.DataAquis_HistPat, WhereParameter.Operand.Equal)
 					Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
 					Return where
 				End Get
@@ -1130,7 +1130,7 @@ Public MustInherit Class _HistPat
 
 			Public ReadOnly Property UsrCad_HistPat() As WhereParameter
 				Get
-					Dim where As WhereParameter = New WhereParameter(ColumnNames.UsrCad_HistPat, Parameters.UsrCad_HistPat, WhereParameter.Operand.EqualTo)
+					Dim where As WhereParameter = New WhereParameter(ColumnNames.UsrCad_HistPat, Parameters.UsrCad_HistPat, WhereParameter.Operand.Equal)
 					Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
 					Return where
 				End Get
@@ -1138,7 +1138,7 @@ Public MustInherit Class _HistPat
 
 			Public ReadOnly Property DataCad_HistPat() As WhereParameter
 				Get
-					Dim where As WhereParameter = New WhereParameter(ColumnNames.DataCad_HistPat, Parameters.DataCad_HistPat, WhereParameter.Operand.EqualTo)
+					Dim where As WhereParameter = New WhereParameter(ColumnNames.DataCad_HistPat, Parameters.DataCad_HistPat, WhereParameter.Operand.Equal)
 					Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
 					Return where
 				End Get
@@ -1146,7 +1146,7 @@ Public MustInherit Class _HistPat
 
 			Public ReadOnly Property Anexos_HistPat() As WhereParameter
 				Get
-					Dim where As WhereParameter = New WhereParameter(ColumnNames.Anexos_HistPat, Parameters.Anexos_HistPat, WhereParameter.Operand.EqualTo)
+					Dim where As WhereParameter = New WhereParameter(ColumnNames.Anexos_HistPat, Parameters.Anexos_HistPat, WhereParameter.Operand.Equal)
 					Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
 					Return where
 				End Get
@@ -1154,7 +1154,7 @@ Public MustInherit Class _HistPat
 
 			Public ReadOnly Property NumPat_HistPat() As WhereParameter
 				Get
-					Dim where As WhereParameter = New WhereParameter(ColumnNames.NumPat_HistPat, Parameters.NumPat_HistPat, WhereParameter.Operand.EqualTo)
+					Dim where As WhereParameter = New WhereParameter(ColumnNames.NumPat_HistPat, Parameters.NumPat_HistPat, WhereParameter.Operand.Equal)
 					Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
 					Return where
 				End Get
@@ -1162,7 +1162,7 @@ Public MustInherit Class _HistPat
 
 			Public ReadOnly Property Empresa_HistPat() As WhereParameter
 				Get
-					Dim where As WhereParameter = New WhereParameter(ColumnNames.Empresa_HistPat, Parameters.Empresa_HistPat, WhereParameter.Operand.EqualTo)
+					Dim where As WhereParameter = New WhereParameter(ColumnNames.Empresa_HistPat, Parameters.Empresa_HistPat, WhereParameter.Operand.Equal)
 					Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
 					Return where
 				End Get
@@ -1170,7 +1170,7 @@ Public MustInherit Class _HistPat
 
 			Public ReadOnly Property NumProc_HistPat() As WhereParameter
 				Get
-					Dim where As WhereParameter = New WhereParameter(ColumnNames.NumProc_HistPat, Parameters.NumProc_HistPat, WhereParameter.Operand.EqualTo)
+					Dim where As WhereParameter = New WhereParameter(ColumnNames.NumProc_HistPat, Parameters.NumProc_HistPat, WhereParameter.Operand.Equal)
 					Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
 					Return where
 				End Get
@@ -1178,7 +1178,7 @@ Public MustInherit Class _HistPat
 
 			Public ReadOnly Property Obra_HistPat() As WhereParameter
 				Get
-					Dim where As WhereParameter = New WhereParameter(ColumnNames.Obra_HistPat, Parameters.Obra_HistPat, WhereParameter.Operand.EqualTo)
+					Dim where As WhereParameter = New WhereParameter(ColumnNames.Obra_HistPat, Parameters.Obra_HistPat, WhereParameter.Operand.Equal)
 					Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
 					Return where
 				End Get
@@ -1186,7 +1186,7 @@ Public MustInherit Class _HistPat
 
 			Public ReadOnly Property CodIns_HistPat() As WhereParameter
 				Get
-					Dim where As WhereParameter = New WhereParameter(ColumnNames.CodIns_HistPat, Parameters.CodIns_HistPat, WhereParameter.Operand.EqualTo)
+					Dim where As WhereParameter = New WhereParameter(ColumnNames.CodIns_HistPat, Parameters.CodIns_HistPat, WhereParameter.Operand.Equal)
 					Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
 					Return where
 				End Get
@@ -1194,7 +1194,7 @@ Public MustInherit Class _HistPat
 
 			Public ReadOnly Property Num_HistPat() As WhereParameter
 				Get
-					Dim where As WhereParameter = New WhereParameter(ColumnNames.Num_HistPat, Parameters.Num_HistPat, WhereParameter.Operand.EqualTo)
+					Dim where As WhereParameter = New WhereParameter(ColumnNames.Num_HistPat, Parameters.Num_HistPat, WhereParameter.Operand.Equal)
 					Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
 					Return where
 				End Get
@@ -1635,7 +1635,7 @@ Public MustInherit Class _HistPat
                     ' ColumnParameter.
                     If(Not _joinparameter.JoinConditions.ContainsKey(CompleteColumnName)) Then
                         'Cria objeto JoinCondition se não existir
-                        jc = New JoinCondition(CompleteColumnName, ColumnParameter, "", WhereParameter.Operand.EqualTo, False, Nothing, Nothing)
+                        jc = New JoinCondition(CompleteColumnName, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
                         _joinparameter.AddJoinCondition(jc)
                     Else
                         'Recupera objeto JoinCondition se já criado para esta coluna (NAO EH POSSIVEL CRIAR OUTRA JOINCONDITION PARA A MESMA COLUNA)
@@ -1768,7 +1768,7 @@ Public MustInherit Class _HistPat
 				If Me._clause.JoinConditions.ContainsKey(ColumnNames.DataAquis_HistPat) Then
 				jc = Me._clause.JoinConditions.Item(ColumnNames.DataAquis_HistPat)
 				Else
-					jc = New JoinCondition(ColumnNames.DataAquis_HistPat, Parameters.DataAquis_HistPat, "", WhereParameter.Operand.EqualTo, False, Nothing, "HistPat")
+					jc = New JoinCondition(ColumnNames.DataAquis_HistPat, Parameters.DataAquis_HistPat, "", WhereParameter.Operand.Equal, False, Nothing, "HistPat")
 					Me._clause.AddJoinCondition(jc)
 				End If
 				Return jc
@@ -1781,7 +1781,7 @@ Public MustInherit Class _HistPat
 				If Me._clause.JoinConditions.ContainsKey(ColumnNames.UsrCad_HistPat) Then
 				jc = Me._clause.JoinConditions.Item(ColumnNames.UsrCad_HistPat)
 				Else
-					jc = New JoinCondition(ColumnNames.UsrCad_HistPat, Parameters.UsrCad_HistPat, "", WhereParameter.Operand.EqualTo, False, Nothing, "HistPat")
+					jc = New JoinCondition(ColumnNames.UsrCad_HistPat, Parameters.UsrCad_HistPat, "", WhereParameter.Operand.Equal, False, Nothing, "HistPat")
 					Me._clause.AddJoinCondition(jc)
 				End If
 				Return jc
@@ -1794,7 +1794,7 @@ Public MustInherit Class _HistPat
 				If Me._clause.JoinConditions.ContainsKey(ColumnNames.DataCad_HistPat) Then
 				jc = Me._clause.JoinConditions.Item(ColumnNames.DataCad_HistPat)
 				Else
-					jc = New JoinCondition(ColumnNames.DataCad_HistPat, Parameters.DataCad_HistPat, "", WhereParameter.Operand.EqualTo, False, Nothing, "HistPat")
+					jc = New JoinCondition(ColumnNames.DataCad_HistPat, Parameters.DataCad_HistPat, "", WhereParameter.Operand.Equal, False, Nothing, "HistPat")
 					Me._clause.AddJoinCondition(jc)
 				End If
 				Return jc
@@ -1807,7 +1807,7 @@ Public MustInherit Class _HistPat
 				If Me._clause.JoinConditions.ContainsKey(ColumnNames.Anexos_HistPat) Then
 				jc = Me._clause.JoinConditions.Item(ColumnNames.Anexos_HistPat)
 				Else
-					jc = New JoinCondition(ColumnNames.Anexos_HistPat, Parameters.Anexos_HistPat, "", WhereParameter.Operand.EqualTo, False, Nothing, "HistPat")
+					jc = New JoinCondition(ColumnNames.Anexos_HistPat, Parameters.Anexos_HistPat, "", WhereParameter.Operand.Equal, False, Nothing, "HistPat")
 					Me._clause.AddJoinCondition(jc)
 				End If
 				Return jc
@@ -1820,7 +1820,7 @@ Public MustInherit Class _HistPat
 				If Me._clause.JoinConditions.ContainsKey(ColumnNames.NumPat_HistPat) Then
 				jc = Me._clause.JoinConditions.Item(ColumnNames.NumPat_HistPat)
 				Else
-					jc = New JoinCondition(ColumnNames.NumPat_HistPat, Parameters.NumPat_HistPat, "", WhereParameter.Operand.EqualTo, False, Nothing, "HistPat")
+					jc = New JoinCondition(ColumnNames.NumPat_HistPat, Parameters.NumPat_HistPat, "", WhereParameter.Operand.Equal, False, Nothing, "HistPat")
 					Me._clause.AddJoinCondition(jc)
 				End If
 				Return jc
@@ -1833,7 +1833,7 @@ Public MustInherit Class _HistPat
 				If Me._clause.JoinConditions.ContainsKey(ColumnNames.Empresa_HistPat) Then
 				jc = Me._clause.JoinConditions.Item(ColumnNames.Empresa_HistPat)
 				Else
-					jc = New JoinCondition(ColumnNames.Empresa_HistPat, Parameters.Empresa_HistPat, "", WhereParameter.Operand.EqualTo, False, Nothing, "HistPat")
+					jc = New JoinCondition(ColumnNames.Empresa_HistPat, Parameters.Empresa_HistPat, "", WhereParameter.Operand.Equal, False, Nothing, "HistPat")
 					Me._clause.AddJoinCondition(jc)
 				End If
 				Return jc
@@ -1846,7 +1846,7 @@ Public MustInherit Class _HistPat
 				If Me._clause.JoinConditions.ContainsKey(ColumnNames.NumProc_HistPat) Then
 				jc = Me._clause.JoinConditions.Item(ColumnNames.NumProc_HistPat)
 				Else
-					jc = New JoinCondition(ColumnNames.NumProc_HistPat, Parameters.NumProc_HistPat, "", WhereParameter.Operand.EqualTo, False, Nothing, "HistPat")
+					jc = New JoinCondition(ColumnNames.NumProc_HistPat, Parameters.NumProc_HistPat, "", WhereParameter.Operand.Equal, False, Nothing, "HistPat")
 					Me._clause.AddJoinCondition(jc)
 				End If
 				Return jc
@@ -1859,7 +1859,7 @@ Public MustInherit Class _HistPat
 				If Me._clause.JoinConditions.ContainsKey(ColumnNames.Obra_HistPat) Then
 				jc = Me._clause.JoinConditions.Item(ColumnNames.Obra_HistPat)
 				Else
-					jc = New JoinCondition(ColumnNames.Obra_HistPat, Parameters.Obra_HistPat, "", WhereParameter.Operand.EqualTo, False, Nothing, "HistPat")
+					jc = New JoinCondition(ColumnNames.Obra_HistPat, Parameters.Obra_HistPat, "", WhereParameter.Operand.Equal, False, Nothing, "HistPat")
 					Me._clause.AddJoinCondition(jc)
 				End If
 				Return jc
@@ -1872,7 +1872,7 @@ Public MustInherit Class _HistPat
 				If Me._clause.JoinConditions.ContainsKey(ColumnNames.CodIns_HistPat) Then
 				jc = Me._clause.JoinConditions.Item(ColumnNames.CodIns_HistPat)
 				Else
-					jc = New JoinCondition(ColumnNames.CodIns_HistPat, Parameters.CodIns_HistPat, "", WhereParameter.Operand.EqualTo, False, Nothing, "HistPat")
+					jc = New JoinCondition(ColumnNames.CodIns_HistPat, Parameters.CodIns_HistPat, "", WhereParameter.Operand.Equal, False, Nothing, "HistPat")
 					Me._clause.AddJoinCondition(jc)
 				End If
 				Return jc
@@ -1885,7 +1885,7 @@ Public MustInherit Class _HistPat
 				If Me._clause.JoinConditions.ContainsKey(ColumnNames.Num_HistPat) Then
 				jc = Me._clause.JoinConditions.Item(ColumnNames.Num_HistPat)
 				Else
-					jc = New JoinCondition(ColumnNames.Num_HistPat, Parameters.Num_HistPat, "", WhereParameter.Operand.EqualTo, False, Nothing, "HistPat")
+					jc = New JoinCondition(ColumnNames.Num_HistPat, Parameters.Num_HistPat, "", WhereParameter.Operand.Equal, False, Nothing, "HistPat")
 					Me._clause.AddJoinCondition(jc)
 				End If
 				Return jc

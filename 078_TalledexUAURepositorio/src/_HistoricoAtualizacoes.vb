@@ -896,7 +896,7 @@ Public MustInherit Class _HistoricoAtualizacoes
                     ' Every access creates and registers a new EqualTo parameter, so reading
                     ' this property twice adds two conditions on the column. The cached
                     ' properties of WhereClause call it once per column.
-                    Dim whereParam As WhereParameter = New WhereParameter(ColumnNames.Num_hista, Parameters.Num_hista, WhereParameter.Operand.EqualTo)
+                    Dim whereParam As WhereParameter = New WhereParameter(ColumnNames.Num_hista, Parameters.Num_hista, WhereParameter.Operand.Equal)
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, whereParam)
                     Return whereParam
                 End Get
@@ -904,7 +904,7 @@ Public MustInherit Class _HistoricoAtualizacoes
 
             Public ReadOnly Property Objeto_hista() As WhereParameter
                 Get
-                    Dim whereParam As WhereParameter = New WhereParameter(ColumnNames.Objeto_hista, Parameters.Objeto_hista, WhereParameter.Operand.EqualTo)
+                    Dim whereParam As WhereParameter = New WhereParameter(ColumnNames.Objeto_hista, Parameters.Objeto_hista, WhereParameter.Operand.Equal)
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, whereParam)
                     Return whereParam
                 End Get
@@ -912,7 +912,7 @@ Public MustInherit Class _HistoricoAtualizacoes
 
             Public ReadOnly Property TipoAcao_hista() As WhereParameter
                 Get
-                    Dim whereParam As WhereParameter = New WhereParameter(ColumnNames.TipoAcao_hista, Parameters.TipoAcao_hista, WhereParameter.Operand.EqualTo)
+                    Dim whereParam As WhereParameter = New WhereParameter(ColumnNames.TipoAcao_hista, Parameters.TipoAcao_hista, WhereParameter.Operand.Equal)
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, whereParam)
                     Return whereParam
                 End Get
@@ -920,7 +920,7 @@ Public MustInherit Class _HistoricoAtualizacoes
 
             Public ReadOnly Property Versao_hista() As WhereParameter
                 Get
-                    Dim whereParam As WhereParameter = New WhereParameter(ColumnNames.Versao_hista, Parameters.Versao_hista, WhereParameter.Operand.EqualTo)
+                    Dim whereParam As WhereParameter = New WhereParameter(ColumnNames.Versao_hista, Parameters.Versao_hista, WhereParameter.Operand.Equal)
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, whereParam)
                     Return whereParam
                 End Get
@@ -928,7 +928,7 @@ Public MustInherit Class _HistoricoAtualizacoes
 
             Public ReadOnly Property Computador_hista() As WhereParameter
                 Get
-                    Dim whereParam As WhereParameter = New WhereParameter(ColumnNames.Computador_hista, Parameters.Computador_hista, WhereParameter.Operand.EqualTo)
+                    Dim whereParam As WhereParameter = New WhereParameter(ColumnNames.Computador_hista, Parameters.Computador_hista, WhereParameter.Operand.Equal)
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, whereParam)
                     Return whereParam
                 End Get
@@ -936,7 +936,7 @@ Public MustInherit Class _HistoricoAtualizacoes
 
             Public ReadOnly Property UsuarioAD_hista() As WhereParameter
                 Get
-                    Dim whereParam As WhereParameter = New WhereParameter(ColumnNames.UsuarioAD_hista, Parameters.UsuarioAD_hista, WhereParameter.Operand.EqualTo)
+                    Dim whereParam As WhereParameter = New WhereParameter(ColumnNames.UsuarioAD_hista, Parameters.UsuarioAD_hista, WhereParameter.Operand.Equal)
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, whereParam)
                     Return whereParam
                 End Get
@@ -944,7 +944,7 @@ Public MustInherit Class _HistoricoAtualizacoes
 
             Public ReadOnly Property UsuarioUAU_hista() As WhereParameter
                 Get
-                    Dim whereParam As WhereParameter = New WhereParameter(ColumnNames.UsuarioUAU_hista, Parameters.UsuarioUAU_hista, WhereParameter.Operand.EqualTo)
+                    Dim whereParam As WhereParameter = New WhereParameter(ColumnNames.UsuarioUAU_hista, Parameters.UsuarioUAU_hista, WhereParameter.Operand.Equal)
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, whereParam)
                     Return whereParam
                 End Get
@@ -952,7 +952,7 @@ Public MustInherit Class _HistoricoAtualizacoes
 
             Public ReadOnly Property DataAtualizacao_hista() As WhereParameter
                 Get
-                    Dim whereParam As WhereParameter = New WhereParameter(ColumnNames.DataAtualizacao_hista, Parameters.DataAtualizacao_hista, WhereParameter.Operand.EqualTo)
+                    Dim whereParam As WhereParameter = New WhereParameter(ColumnNames.DataAtualizacao_hista, Parameters.DataAtualizacao_hista, WhereParameter.Operand.Equal)
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, whereParam)
                     Return whereParam
                 End Get
@@ -960,7 +960,7 @@ Public MustInherit Class _HistoricoAtualizacoes
 
             Public ReadOnly Property NumHvbd_hista() As WhereParameter
                 Get
-                    Dim whereParam As WhereParameter = New WhereParameter(ColumnNames.NumHvbd_hista, Parameters.NumHvbd_hista, WhereParameter.Operand.EqualTo)
+                    Dim whereParam As WhereParameter = New WhereParameter(ColumnNames.NumHvbd_hista, Parameters.NumHvbd_hista, WhereParameter.Operand.Equal)
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, whereParam)
                     Return whereParam
                 End Get
@@ -1370,7 +1370,7 @@ Public MustInherit Class _HistoricoAtualizacoes
             ' holds one condition.
             If Not Me._joinparameter.JoinConditions.ContainsKey(FromAlias) Then
 
-                jCondition = New JoinCondition(FromAlias, ColumnParameter, "", WhereParameter.Operand.EqualTo, False, Nothing, Nothing)
+                jCondition = New JoinCondition(FromAlias, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
                 Me._joinparameter.AddJoinCondition(jCondition)
 
             Else
@@ -1489,7 +1489,7 @@ Public MustInherit Class _HistoricoAtualizacoes
 
                     Else
 
-                        condition = New JoinCondition(ColumnNames.Num_hista, Parameters.Num_hista, "", WhereParameter.Operand.EqualTo, False, Nothing, "HistoricoAtualizacoes")
+                        condition = New JoinCondition(ColumnNames.Num_hista, Parameters.Num_hista, "", WhereParameter.Operand.Equal, False, Nothing, "HistoricoAtualizacoes")
                         Me._clause.AddJoinCondition(condition)
 
                     End If
@@ -1508,7 +1508,7 @@ Public MustInherit Class _HistoricoAtualizacoes
 
                     Else
 
-                        condition = New JoinCondition(ColumnNames.Objeto_hista, Parameters.Objeto_hista, "", WhereParameter.Operand.EqualTo, False, Nothing, "HistoricoAtualizacoes")
+                        condition = New JoinCondition(ColumnNames.Objeto_hista, Parameters.Objeto_hista, "", WhereParameter.Operand.Equal, False, Nothing, "HistoricoAtualizacoes")
                         Me._clause.AddJoinCondition(condition)
 
                     End If
@@ -1527,7 +1527,7 @@ Public MustInherit Class _HistoricoAtualizacoes
 
                     Else
 
-                        condition = New JoinCondition(ColumnNames.TipoAcao_hista, Parameters.TipoAcao_hista, "", WhereParameter.Operand.EqualTo, False, Nothing, "HistoricoAtualizacoes")
+                        condition = New JoinCondition(ColumnNames.TipoAcao_hista, Parameters.TipoAcao_hista, "", WhereParameter.Operand.Equal, False, Nothing, "HistoricoAtualizacoes")
                         Me._clause.AddJoinCondition(condition)
 
                     End If
@@ -1546,7 +1546,7 @@ Public MustInherit Class _HistoricoAtualizacoes
 
                     Else
 
-                        condition = New JoinCondition(ColumnNames.Versao_hista, Parameters.Versao_hista, "", WhereParameter.Operand.EqualTo, False, Nothing, "HistoricoAtualizacoes")
+                        condition = New JoinCondition(ColumnNames.Versao_hista, Parameters.Versao_hista, "", WhereParameter.Operand.Equal, False, Nothing, "HistoricoAtualizacoes")
                         Me._clause.AddJoinCondition(condition)
 
                     End If
@@ -1565,7 +1565,7 @@ Public MustInherit Class _HistoricoAtualizacoes
 
                     Else
 
-                        condition = New JoinCondition(ColumnNames.Computador_hista, Parameters.Computador_hista, "", WhereParameter.Operand.EqualTo, False, Nothing, "HistoricoAtualizacoes")
+                        condition = New JoinCondition(ColumnNames.Computador_hista, Parameters.Computador_hista, "", WhereParameter.Operand.Equal, False, Nothing, "HistoricoAtualizacoes")
                         Me._clause.AddJoinCondition(condition)
 
                     End If
@@ -1584,7 +1584,7 @@ Public MustInherit Class _HistoricoAtualizacoes
 
                     Else
 
-                        condition = New JoinCondition(ColumnNames.UsuarioAD_hista, Parameters.UsuarioAD_hista, "", WhereParameter.Operand.EqualTo, False, Nothing, "HistoricoAtualizacoes")
+                        condition = New JoinCondition(ColumnNames.UsuarioAD_hista, Parameters.UsuarioAD_hista, "", WhereParameter.Operand.Equal, False, Nothing, "HistoricoAtualizacoes")
                         Me._clause.AddJoinCondition(condition)
 
                     End If
@@ -1603,7 +1603,7 @@ Public MustInherit Class _HistoricoAtualizacoes
 
                     Else
 
-                        condition = New JoinCondition(ColumnNames.UsuarioUAU_hista, Parameters.UsuarioUAU_hista, "", WhereParameter.Operand.EqualTo, False, Nothing, "HistoricoAtualizacoes")
+                        condition = New JoinCondition(ColumnNames.UsuarioUAU_hista, Parameters.UsuarioUAU_hista, "", WhereParameter.Operand.Equal, False, Nothing, "HistoricoAtualizacoes")
                         Me._clause.AddJoinCondition(condition)
 
                     End If
@@ -1622,7 +1622,7 @@ Public MustInherit Class _HistoricoAtualizacoes
 
                     Else
 
-                        condition = New JoinCondition(ColumnNames.DataAtualizacao_hista, Parameters.DataAtualizacao_hista, "", WhereParameter.Operand.EqualTo, False, Nothing, "HistoricoAtualizacoes")
+                        condition = New JoinCondition(ColumnNames.DataAtualizacao_hista, Parameters.DataAtualizacao_hista, "", WhereParameter.Operand.Equal, False, Nothing, "HistoricoAtualizacoes")
                         Me._clause.AddJoinCondition(condition)
 
                     End If
@@ -1641,7 +1641,7 @@ Public MustInherit Class _HistoricoAtualizacoes
 
                     Else
 
-                        condition = New JoinCondition(ColumnNames.NumHvbd_hista, Parameters.NumHvbd_hista, "", WhereParameter.Operand.EqualTo, False, Nothing, "HistoricoAtualizacoes")
+                        condition = New JoinCondition(ColumnNames.NumHvbd_hista, Parameters.NumHvbd_hista, "", WhereParameter.Operand.Equal, False, Nothing, "HistoricoAtualizacoes")
                         Me._clause.AddJoinCondition(condition)
 
                     End If

@@ -2230,7 +2230,6 @@ Public MustInherit Class _HistoricoFuncaoEmpresa
     ''' Property-based copy of ColumnNames for COM clients. ColumnNames is ComVisible(False) and
     ''' exposes only constants. Each value here must stay equal to its ColumnNames counterpart.
     ''' </summary>
-    <System.Runtime.InteropServices.ClassInterface(System.Runtime.InteropServices.ClassInterfaceType.None)> _
     <Microsoft.VisualBasic.ComClass()> _
     Public Class HistoricoFuncaoEmpresaColumnNames
 

@@ -504,7 +504,6 @@ Partial Public MustInherit Class _HistoricoProvDescEmp
             End Get
         End Property
     End Class
-    <System.Runtime.InteropServices.ClassInterface(System.Runtime.InteropServices.ClassInterfaceType.None)>
     <Microsoft.VisualBasic.ComClass()>
     Partial Public Class HistoricoProvDescEmpColumnNames
 

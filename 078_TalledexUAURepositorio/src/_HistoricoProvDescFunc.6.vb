@@ -1008,7 +1008,6 @@ Partial Public MustInherit Class _HistoricoProvDescFunc
 
   End Class
 
-  <System.Runtime.InteropServices.ClassInterface(System.Runtime.InteropServices.ClassInterfaceType.None)> _
   <ComClass()> _
   Partial Public Class HistoricoProvDescFuncColumnNames
 

@@ -704,7 +704,6 @@ Inherits Talledex.UAU.DAL.SqlClientEntity
 	''' Exposes the ColumnNames constants as instance properties, so COM callers can read the column
 	''' names through ColumnNamesCOM.
 	''' </summary>
-	<System.Runtime.InteropServices.ClassInterface(System.Runtime.InteropServices.ClassInterfaceType.None)> _
 	<Microsoft.VisualBasic.ComClass()> _
 	Public Class IntegracaoColumnNames
 

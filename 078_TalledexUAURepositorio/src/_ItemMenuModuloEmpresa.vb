@@ -459,7 +459,6 @@ Public MustInherit Class _ItemMenuModuloEmpresa
 #End Region	
 
 #Region "ColumnNames"
-	<System.Runtime.InteropServices.ClassInterface(System.Runtime.InteropServices.ClassInterfaceType.None)> _
 	<Microsoft.VisualBasic.ComClass()> _
 	Public Class ItemMenuModuloEmpresaColumnNames
 

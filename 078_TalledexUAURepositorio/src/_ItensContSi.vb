@@ -1447,10 +1447,8 @@ Public MustInherit Class _ItensContSi
 
      ''' <summary>
      ''' The ColumnNames constants are ComVisible(False), so COM clients cannot see them. This class
-     ''' exposes the same names as read-only properties. ClassInterfaceType.None stops .NET from
-     ''' generating its own class interface alongside the one ComClass provides.
+     ''' exposes the same names as read-only properties, through the interface ComClass provides.
      ''' </summary>
-     <System.Runtime.InteropServices.ClassInterface(System.Runtime.InteropServices.ClassInterfaceType.None)> _
      <ComClass()> _
     Public Class ItensContSiColumnNames
 

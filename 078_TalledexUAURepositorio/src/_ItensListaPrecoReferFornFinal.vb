@@ -83,7 +83,7 @@ Public MustInherit Class _ItensListaPrecoReferFornFinal
 			''' </summary>
 			Public ReadOnly Property Num_ilprff() As WhereParameter
 				Get
-					Dim where As WhereParameter = New WhereParameter(ColumnNames.Num_ilprff, Parameters.Num_ilprff, WhereParameter.Operand.Equal_)
+					Dim where As WhereParameter = New WhereParameter(ColumnNames.Num_ilprff, Parameters.Num_ilprff, WhereParameter.Operand.Equal)
 					Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
 					Return where
 				End Get
@@ -91,7 +91,7 @@ Public MustInherit Class _ItensListaPrecoReferFornFinal
 
 			Public ReadOnly Property NumIlprf_ilprff() As WhereParameter
 				Get
-					Dim where As WhereParameter = New WhereParameter(ColumnNames.NumIlprf_ilprff, Parameters.NumIlprf_ilprff, WhereParameter.Operand.Equal_)
+					Dim where As WhereParameter = New WhereParameter(ColumnNames.NumIlprf_ilprff, Parameters.NumIlprf_ilprff, WhereParameter.Operand.Equal)
 					Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
 					Return where
 				End Get
@@ -99,7 +99,7 @@ Public MustInherit Class _ItensListaPrecoReferFornFinal
 
 			Public ReadOnly Property PorcIPI_ilprff() As WhereParameter
 				Get
-					Dim where As WhereParameter = New WhereParameter(ColumnNames.PorcIPI_ilprff, Parameters.PorcIPI_ilprff, WhereParameter.Operand.Equal_)
+					Dim where As WhereParameter = New WhereParameter(ColumnNames.PorcIPI_ilprff, Parameters.PorcIPI_ilprff, WhereParameter.Operand.Equal)
 					Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
 					Return where
 				End Get
@@ -107,7 +107,7 @@ Public MustInherit Class _ItensListaPrecoReferFornFinal
 
 			Public ReadOnly Property ValorIPI_ilprff() As WhereParameter
 				Get
-					Dim where As WhereParameter = New WhereParameter(ColumnNames.ValorIPI_ilprff, Parameters.ValorIPI_ilprff, WhereParameter.Operand.Equal_)
+					Dim where As WhereParameter = New WhereParameter(ColumnNames.ValorIPI_ilprff, Parameters.ValorIPI_ilprff, WhereParameter.Operand.Equal)
 					Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
 					Return where
 				End Get
@@ -115,7 +115,7 @@ Public MustInherit Class _ItensListaPrecoReferFornFinal
 
 			Public ReadOnly Property PorcICMS_ilprff() As WhereParameter
 				Get
-					Dim where As WhereParameter = New WhereParameter(ColumnNames.PorcICMS_ilprff, Parameters.PorcICMS_ilprff, WhereParameter.Operand.Equal_)
+					Dim where As WhereParameter = New WhereParameter(ColumnNames.PorcICMS_ilprff, Parameters.PorcICMS_ilprff, WhereParameter.Operand.Equal)
 					Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
 					Return where
 				End Get
@@ -123,7 +123,7 @@ Public MustInherit Class _ItensListaPrecoReferFornFinal
 
 			Public ReadOnly Property ValorICMS_ilprff() As WhereParameter
 				Get
-					Dim where As WhereParameter = New WhereParameter(ColumnNames.ValorICMS_ilprff, Parameters.ValorICMS_ilprff, WhereParameter.Operand.Equal_)
+					Dim where As WhereParameter = New WhereParameter(ColumnNames.ValorICMS_ilprff, Parameters.ValorICMS_ilprff, WhereParameter.Operand.Equal)
 					Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
 					Return where
 				End Get
@@ -131,7 +131,7 @@ Public MustInherit Class _ItensListaPrecoReferFornFinal
 
 			Public ReadOnly Property PorcDifICMS_ilprff() As WhereParameter
 				Get
-					Dim where As WhereParameter = New WhereParameter(ColumnNames.PorcDifICMS_ilprff, Parameters.PorcDifICMS_ilprff, WhereParameter.Operand.Equal_)
+					Dim where As WhereParameter = New WhereParameter(ColumnNames.PorcDifICMS_ilprff, Parameters.PorcDifICMS_ilprff, WhereParameter.Operand.Equal)
 					Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
 					Return where
 				End Get
@@ -139,7 +139,7 @@ Public MustInherit Class _ItensListaPrecoReferFornFinal
 
 			Public ReadOnly Property ValorDifICMS_ilprff() As WhereParameter
 				Get
-					Dim where As WhereParameter = New WhereParameter(ColumnNames.ValorDifICMS_ilprff, Parameters.ValorDifICMS_ilprff, WhereParameter.Operand.Equal_)
+					Dim where As WhereParameter = New WhereParameter(ColumnNames.ValorDifICMS_ilprff, Parameters.ValorDifICMS_ilprff, WhereParameter.Operand.Equal)
 					Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
 					Return where
 				End Get
@@ -147,7 +147,7 @@ Public MustInherit Class _ItensListaPrecoReferFornFinal
 
 			Public ReadOnly Property PrecoFinal_ilprff() As WhereParameter
 				Get
-					Dim where As WhereParameter = New WhereParameter(ColumnNames.PrecoFinal_ilprff, Parameters.PrecoFinal_ilprff, WhereParameter.Operand.Equal_)
+					Dim where As WhereParameter = New WhereParameter(ColumnNames.PrecoFinal_ilprff, Parameters.PrecoFinal_ilprff, WhereParameter.Operand.Equal)
 					Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
 					Return where
 				End Get
@@ -155,7 +155,7 @@ Public MustInherit Class _ItensListaPrecoReferFornFinal
 
 			Public ReadOnly Property Data_ilprff() As WhereParameter
 				Get
-					Dim where As WhereParameter = New WhereParameter(ColumnNames.Data_ilprff, Parameters.Data_ilprff, WhereParameter.Operand.Equal_)
+					Dim where As WhereParameter = New WhereParameter(ColumnNames.Data_ilprff, Parameters.Data_ilprff, WhereParameter.Operand.Equal)
 					Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
 					Return where
 				End Get
@@ -163,7 +163,7 @@ Public MustInherit Class _ItensListaPrecoReferFornFinal
 
 			Public ReadOnly Property UsrAlt_ilprff() As WhereParameter
 				Get
-					Dim where As WhereParameter = New WhereParameter(ColumnNames.UsrAlt_ilprff, Parameters.UsrAlt_ilprff, WhereParameter.Operand.Equal_)
+					Dim where As WhereParameter = New WhereParameter(ColumnNames.UsrAlt_ilprff, Parameters.UsrAlt_ilprff, WhereParameter.Operand.Equal)
 					Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
 					Return where
 				End Get
@@ -1611,7 +1611,7 @@ Public MustInherit Class _ItensListaPrecoReferFornFinal
 					If Me._clause.JoinConditions.ContainsKey(ColumnNames.Num_ilprff) Then
 						where = Me._clause.JoinConditions(ColumnNames.Num_ilprff)
 					Else
-						where = New JoinCondition(ColumnNames.Num_ilprff, Parameters.Num_ilprff, "", (Talledex.UAU.DAL.WhereParameter.Operand.Equal_), False, Nothing, "ItensListaPrecoReferFornFinal")
+						where = New JoinCondition(ColumnNames.Num_ilprff, Parameters.Num_ilprff, "", (Talledex.UAU.DAL.WhereParameter.Operand.Equal), False, Nothing, "ItensListaPrecoReferFornFinal")
 						Me._clause.AddJoinCondition(where)
 					End If
 
@@ -1628,7 +1628,7 @@ Public MustInherit Class _ItensListaPrecoReferFornFinal
 					If Me._clause.JoinConditions.ContainsKey(ColumnNames.NumIlprf_ilprff) Then
 						where = Me._clause.JoinConditions(ColumnNames.NumIlprf_ilprff)
 					Else
-						where = New JoinCondition(ColumnNames.NumIlprf_ilprff, Parameters.NumIlprf_ilprff, "", (Talledex.UAU.DAL.WhereParameter.Operand.Equal_), False, Nothing, "ItensListaPrecoReferFornFinal")
+						where = New JoinCondition(ColumnNames.NumIlprf_ilprff, Parameters.NumIlprf_ilprff, "", (Talledex.UAU.DAL.WhereParameter.Operand.Equal), False, Nothing, "ItensListaPrecoReferFornFinal")
 						Me._clause.AddJoinCondition(where)
 					End If
 
@@ -1645,7 +1645,7 @@ Public MustInherit Class _ItensListaPrecoReferFornFinal
 					If Me._clause.JoinConditions.ContainsKey(ColumnNames.PorcIPI_ilprff) Then
 						where = Me._clause.JoinConditions(ColumnNames.PorcIPI_ilprff)
 					Else
-						where = New JoinCondition(ColumnNames.PorcIPI_ilprff, Parameters.PorcIPI_ilprff, "", (Talledex.UAU.DAL.WhereParameter.Operand.Equal_), False, Nothing, "ItensListaPrecoReferFornFinal")
+						where = New JoinCondition(ColumnNames.PorcIPI_ilprff, Parameters.PorcIPI_ilprff, "", (Talledex.UAU.DAL.WhereParameter.Operand.Equal), False, Nothing, "ItensListaPrecoReferFornFinal")
 						Me._clause.AddJoinCondition(where)
 					End If
 
@@ -1662,7 +1662,7 @@ Public MustInherit Class _ItensListaPrecoReferFornFinal
 					If Me._clause.JoinConditions.ContainsKey(ColumnNames.ValorIPI_ilprff) Then
 						where = Me._clause.JoinConditions(ColumnNames.ValorIPI_ilprff)
 					Else
-						where = New JoinCondition(ColumnNames.ValorIPI_ilprff, Parameters.ValorIPI_ilprff, "", (Talledex.UAU.DAL.WhereParameter.Operand.Equal_), False, Nothing, "ItensListaPrecoReferFornFinal")
+						where = New JoinCondition(ColumnNames.ValorIPI_ilprff, Parameters.ValorIPI_ilprff, "", (Talledex.UAU.DAL.WhereParameter.Operand.Equal), False, Nothing, "ItensListaPrecoReferFornFinal")
 						Me._clause.AddJoinCondition(where)
 					End If
 
@@ -1679,7 +1679,7 @@ Public MustInherit Class _ItensListaPrecoReferFornFinal
 					If Me._clause.JoinConditions.ContainsKey(ColumnNames.PorcICMS_ilprff) Then
 						where = Me._clause.JoinConditions(ColumnNames.PorcICMS_ilprff)
 					Else
-						where = New JoinCondition(ColumnNames.PorcICMS_ilprff, Parameters.PorcICMS_ilprff, "", (Talledex.UAU.DAL.WhereParameter.Operand.Equal_), False, Nothing, "ItensListaPrecoReferFornFinal")
+						where = New JoinCondition(ColumnNames.PorcICMS_ilprff, Parameters.PorcICMS_ilprff, "", (Talledex.UAU.DAL.WhereParameter.Operand.Equal), False, Nothing, "ItensListaPrecoReferFornFinal")
 						Me._clause.AddJoinCondition(where)
 					End If
 
@@ -1696,7 +1696,7 @@ Public MustInherit Class _ItensListaPrecoReferFornFinal
 					If Me._clause.JoinConditions.ContainsKey(ColumnNames.ValorICMS_ilprff) Then
 						where = Me._clause.JoinConditions(ColumnNames.ValorICMS_ilprff)
 					Else
-						where = New JoinCondition(ColumnNames.ValorICMS_ilprff, Parameters.ValorICMS_ilprff, "", (Talledex.UAU.DAL.WhereParameter.Operand.Equal_), False, Nothing, "ItensListaPrecoReferFornFinal")
+						where = New JoinCondition(ColumnNames.ValorICMS_ilprff, Parameters.ValorICMS_ilprff, "", (Talledex.UAU.DAL.WhereParameter.Operand.Equal), False, Nothing, "ItensListaPrecoReferFornFinal")
 						Me._clause.AddJoinCondition(where)
 					End If
 
@@ -1713,7 +1713,7 @@ Public MustInherit Class _ItensListaPrecoReferFornFinal
 					If Me._clause.JoinConditions.ContainsKey(ColumnNames.PorcDifICMS_ilprff) Then
 						where = Me._clause.JoinConditions(ColumnNames.PorcDifICMS_ilprff)
 					Else
-						where = New JoinCondition(ColumnNames.PorcDifICMS_ilprff, Parameters.PorcDifICMS_ilprff, "", (Talledex.UAU.DAL.WhereParameter.Operand.Equal_), False, Nothing, "ItensListaPrecoReferFornFinal")
+						where = New JoinCondition(ColumnNames.PorcDifICMS_ilprff, Parameters.PorcDifICMS_ilprff, "", (Talledex.UAU.DAL.WhereParameter.Operand.Equal), False, Nothing, "ItensListaPrecoReferFornFinal")
 						Me._clause.AddJoinCondition(where)
 					End If
 
@@ -1730,7 +1730,7 @@ Public MustInherit Class _ItensListaPrecoReferFornFinal
 					If Me._clause.JoinConditions.ContainsKey(ColumnNames.ValorDifICMS_ilprff) Then
 						where = Me._clause.JoinConditions(ColumnNames.ValorDifICMS_ilprff)
 					Else
-						where = New JoinCondition(ColumnNames.ValorDifICMS_ilprff, Parameters.ValorDifICMS_ilprff, "", (Talledex.UAU.DAL.WhereParameter.Operand.Equal_), False, Nothing, "ItensListaPrecoReferFornFinal")
+						where = New JoinCondition(ColumnNames.ValorDifICMS_ilprff, Parameters.ValorDifICMS_ilprff, "", (Talledex.UAU.DAL.WhereParameter.Operand.Equal), False, Nothing, "ItensListaPrecoReferFornFinal")
 						Me._clause.AddJoinCondition(where)
 					End If
 
@@ -1747,7 +1747,7 @@ Public MustInherit Class _ItensListaPrecoReferFornFinal
 					If Me._clause.JoinConditions.ContainsKey(ColumnNames.PrecoFinal_ilprff) Then
 						where = Me._clause.JoinConditions(ColumnNames.PrecoFinal_ilprff)
 					Else
-						where = New JoinCondition(ColumnNames.PrecoFinal_ilprff, Parameters.PrecoFinal_ilprff, "", (Talledex.UAU.DAL.WhereParameter.Operand.Equal_), False, Nothing, "ItensListaPrecoReferFornFinal")
+						where = New JoinCondition(ColumnNames.PrecoFinal_ilprff, Parameters.PrecoFinal_ilprff, "", (Talledex.UAU.DAL.WhereParameter.Operand.Equal), False, Nothing, "ItensListaPrecoReferFornFinal")
 						Me._clause.AddJoinCondition(where)
 					End If
 
@@ -1764,7 +1764,7 @@ Public MustInherit Class _ItensListaPrecoReferFornFinal
 					If Me._clause.JoinConditions.ContainsKey(ColumnNames.Data_ilprff) Then
 						where = Me._clause.JoinConditions(ColumnNames.Data_ilprff)
 					Else
-						where = New JoinCondition(ColumnNames.Data_ilprff, Parameters.Data_ilprff, "", (Talledex.UAU.DAL.WhereParameter.Operand.Equal_), False, Nothing, "ItensListaPrecoReferFornFinal")
+						where = New JoinCondition(ColumnNames.Data_ilprff, Parameters.Data_ilprff, "", (Talledex.UAU.DAL.WhereParameter.Operand.Equal), False, Nothing, "ItensListaPrecoReferFornFinal")
 						Me._clause.AddJoinCondition(where)
 					End If
 
@@ -1781,7 +1781,7 @@ Public MustInherit Class _ItensListaPrecoReferFornFinal
 					If Me._clause.JoinConditions.ContainsKey(ColumnNames.UsrAlt_ilprff) Then
 						where = Me._clause.JoinConditions(ColumnNames.UsrAlt_ilprff)
 					Else
-						where = New JoinCondition(ColumnNames.UsrAlt_ilprff, Parameters.UsrAlt_ilprff, "", (Talledex.UAU.DAL.WhereParameter.Operand.Equal_), False, Nothing, "ItensListaPrecoReferFornFinal")
+						where = New JoinCondition(ColumnNames.UsrAlt_ilprff, Parameters.UsrAlt_ilprff, "", (Talledex.UAU.DAL.WhereParameter.Operand.Equal), False, Nothing, "ItensListaPrecoReferFornFinal")
 						Me._clause.AddJoinCondition(where)
 					End If
 

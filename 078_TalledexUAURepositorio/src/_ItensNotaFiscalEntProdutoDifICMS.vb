@@ -688,7 +688,6 @@ Public MustInherit Class _ItensNotaFiscalEntProdutoDifICMS
     ''' Each property returns the matching ColumnNames constant, so the two lists must stay in
     ''' step.
     ''' </summary>
-    <ClassInterface(ClassInterfaceType.None)> _
     <Microsoft.VisualBasic.ComClass()> _
     Public Class ItensNotaFiscalEntProdutoDifICMSColumnNames
 

@@ -790,7 +790,7 @@ Public MustInherit Class _ItensNotaFiscalEntProdutoXML
             ''' </summary>
             Public ReadOnly Property Identificador_infep() As WhereParameter
                 Get
-                    Dim where As WhereParameter = New WhereParameter(ColumnNames.Identificador_infep, Parameters.Identificador_infep, WhereParameter.Operand.EqualsTo)
+                    Dim where As WhereParameter = New WhereParameter(ColumnNames.Identificador_infep, Parameters.Identificador_infep, WhereParameter.Operand.Equal)
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
                     Return where
                 End Get
@@ -798,7 +798,7 @@ Public MustInherit Class _ItensNotaFiscalEntProdutoXML
 
             Public ReadOnly Property IdentificadorNFe_infep() As WhereParameter
                 Get
-                    Dim where As WhereParameter = New WhereParameter(ColumnNames.IdentificadorNFe_infep, Parameters.IdentificadorNFe_infep, WhereParameter.Operand.EqualsTo)
+                    Dim where As WhereParameter = New WhereParameter(ColumnNames.IdentificadorNFe_infep, Parameters.IdentificadorNFe_infep, WhereParameter.Operand.Equal)
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
                     Return where
                 End Get
@@ -806,7 +806,7 @@ Public MustInherit Class _ItensNotaFiscalEntProdutoXML
 
             Public ReadOnly Property CodigoProd_infep() As WhereParameter
                 Get
-                    Dim where As WhereParameter = New WhereParameter(ColumnNames.CodigoProd_infep, Parameters.CodigoProd_infep, WhereParameter.Operand.EqualsTo)
+                    Dim where As WhereParameter = New WhereParameter(ColumnNames.CodigoProd_infep, Parameters.CodigoProd_infep, WhereParameter.Operand.Equal)
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
                     Return where
                 End Get
@@ -814,7 +814,7 @@ Public MustInherit Class _ItensNotaFiscalEntProdutoXML
 
             Public ReadOnly Property DescrProd_infep() As WhereParameter
                 Get
-                    Dim where As WhereParameter = New WhereParameter(ColumnNames.DescrProd_infep, Parameters.DescrProd_infep, WhereParameter.Operand.EqualsTo)
+                    Dim where As WhereParameter = New WhereParameter(ColumnNames.DescrProd_infep, Parameters.DescrProd_infep, WhereParameter.Operand.Equal)
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
                     Return where
                 End Get
@@ -822,7 +822,7 @@ Public MustInherit Class _ItensNotaFiscalEntProdutoXML
 
             Public ReadOnly Property NCM_infep() As WhereParameter
                 Get
-                    Dim where As WhereParameter = New WhereParameter(ColumnNames.NCM_infep, Parameters.NCM_infep, WhereParameter.Operand.EqualsTo)
+                    Dim where As WhereParameter = New WhereParameter(ColumnNames.NCM_infep, Parameters.NCM_infep, WhereParameter.Operand.Equal)
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
                     Return where
                 End Get
@@ -830,7 +830,7 @@ Public MustInherit Class _ItensNotaFiscalEntProdutoXML
 
             Public ReadOnly Property CFOP_infep() As WhereParameter
                 Get
-                    Dim where As WhereParameter = New WhereParameter(ColumnNames.CFOP_infep, Parameters.CFOP_infep, WhereParameter.Operand.EqualsTo)
+                    Dim where As WhereParameter = New WhereParameter(ColumnNames.CFOP_infep, Parameters.CFOP_infep, WhereParameter.Operand.Equal)
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
                     Return where
                 End Get
@@ -838,7 +838,7 @@ Public MustInherit Class _ItensNotaFiscalEntProdutoXML
 
             Public ReadOnly Property Unid_infep() As WhereParameter
                 Get
-                    Dim where As WhereParameter = New WhereParameter(ColumnNames.Unid_infep, Parameters.Unid_infep, WhereParameter.Operand.EqualsTo)
+                    Dim where As WhereParameter = New WhereParameter(ColumnNames.Unid_infep, Parameters.Unid_infep, WhereParameter.Operand.Equal)
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
                     Return where
                 End Get
@@ -846,7 +846,7 @@ Public MustInherit Class _ItensNotaFiscalEntProdutoXML
 
             Public ReadOnly Property Qtde_infep() As WhereParameter
                 Get
-                    Dim where As WhereParameter = New WhereParameter(ColumnNames.Qtde_infep, Parameters.Qtde_infep, WhereParameter.Operand.EqualsTo)
+                    Dim where As WhereParameter = New WhereParameter(ColumnNames.Qtde_infep, Parameters.Qtde_infep, WhereParameter.Operand.Equal)
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
                     Return where
                 End Get
@@ -854,7 +854,7 @@ Public MustInherit Class _ItensNotaFiscalEntProdutoXML
 
             Public ReadOnly Property ValUnit_infep() As WhereParameter
                 Get
-                    Dim where As WhereParameter = New WhereParameter(ColumnNames.ValUnit_infep, Parameters.ValUnit_infep, WhereParameter.Operand.EqualsTo)
+                    Dim where As WhereParameter = New WhereParameter(ColumnNames.ValUnit_infep, Parameters.ValUnit_infep, WhereParameter.Operand.Equal)
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
                     Return where
                 End Get
@@ -862,7 +862,7 @@ Public MustInherit Class _ItensNotaFiscalEntProdutoXML
 
             Public ReadOnly Property ValTotProd_infep() As WhereParameter
                 Get
-                    Dim where As WhereParameter = New WhereParameter(ColumnNames.ValTotProd_infep, Parameters.ValTotProd_infep, WhereParameter.Operand.EqualsTo)
+                    Dim where As WhereParameter = New WhereParameter(ColumnNames.ValTotProd_infep, Parameters.ValTotProd_infep, WhereParameter.Operand.Equal)
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
                     Return where
                 End Get
@@ -870,7 +870,7 @@ Public MustInherit Class _ItensNotaFiscalEntProdutoXML
 
             Public ReadOnly Property CST_infep() As WhereParameter
                 Get
-                    Dim where As WhereParameter = New WhereParameter(ColumnNames.CST_infep, Parameters.CST_infep, WhereParameter.Operand.EqualsTo)
+                    Dim where As WhereParameter = New WhereParameter(ColumnNames.CST_infep, Parameters.CST_infep, WhereParameter.Operand.Equal)
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
                     Return where
                 End Get
@@ -878,7 +878,7 @@ Public MustInherit Class _ItensNotaFiscalEntProdutoXML
 
             Public ReadOnly Property CodigoEAN_infep() As WhereParameter
                 Get
-                    Dim where As WhereParameter = New WhereParameter(ColumnNames.CodigoEAN_infep, Parameters.CodigoEAN_infep, WhereParameter.Operand.EqualsTo)
+                    Dim where As WhereParameter = New WhereParameter(ColumnNames.CodigoEAN_infep, Parameters.CodigoEAN_infep, WhereParameter.Operand.Equal)
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
                     Return where
                 End Get
@@ -886,7 +886,7 @@ Public MustInherit Class _ItensNotaFiscalEntProdutoXML
 
             Public ReadOnly Property ValBaseICMS_Infep() As WhereParameter
                 Get
-                    Dim where As WhereParameter = New WhereParameter(ColumnNames.ValBaseICMS_Infep, Parameters.ValBaseICMS_Infep, WhereParameter.Operand.EqualsTo)
+                    Dim where As WhereParameter = New WhereParameter(ColumnNames.ValBaseICMS_Infep, Parameters.ValBaseICMS_Infep, WhereParameter.Operand.Equal)
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
                     Return where
                 End Get
@@ -894,7 +894,7 @@ Public MustInherit Class _ItensNotaFiscalEntProdutoXML
 
             Public ReadOnly Property PorcICMS_Infep() As WhereParameter
                 Get
-                    Dim where As WhereParameter = New WhereParameter(ColumnNames.PorcICMS_Infep, Parameters.PorcICMS_Infep, WhereParameter.Operand.EqualsTo)
+                    Dim where As WhereParameter = New WhereParameter(ColumnNames.PorcICMS_Infep, Parameters.PorcICMS_Infep, WhereParameter.Operand.Equal)
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
                     Return where
                 End Get
@@ -902,7 +902,7 @@ Public MustInherit Class _ItensNotaFiscalEntProdutoXML
 
             Public ReadOnly Property ValICMS_infep() As WhereParameter
                 Get
-                    Dim where As WhereParameter = New WhereParameter(ColumnNames.ValICMS_infep, Parameters.ValICMS_infep, WhereParameter.Operand.EqualsTo)
+                    Dim where As WhereParameter = New WhereParameter(ColumnNames.ValICMS_infep, Parameters.ValICMS_infep, WhereParameter.Operand.Equal)
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
                     Return where
                 End Get
@@ -910,7 +910,7 @@ Public MustInherit Class _ItensNotaFiscalEntProdutoXML
 
             Public ReadOnly Property ValBaseIPI_infep() As WhereParameter
                 Get
-                    Dim where As WhereParameter = New WhereParameter(ColumnNames.ValBaseIPI_infep, Parameters.ValBaseIPI_infep, WhereParameter.Operand.EqualsTo)
+                    Dim where As WhereParameter = New WhereParameter(ColumnNames.ValBaseIPI_infep, Parameters.ValBaseIPI_infep, WhereParameter.Operand.Equal)
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
                     Return where
                 End Get
@@ -918,7 +918,7 @@ Public MustInherit Class _ItensNotaFiscalEntProdutoXML
 
             Public ReadOnly Property PorcIPI_Infep() As WhereParameter
                 Get
-                    Dim where As WhereParameter = New WhereParameter(ColumnNames.PorcIPI_Infep, Parameters.PorcIPI_Infep, WhereParameter.Operand.EqualsTo)
+                    Dim where As WhereParameter = New WhereParameter(ColumnNames.PorcIPI_Infep, Parameters.PorcIPI_Infep, WhereParameter.Operand.Equal)
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
                     Return where
                 End Get
@@ -926,7 +926,7 @@ Public MustInherit Class _ItensNotaFiscalEntProdutoXML
 
             Public ReadOnly Property ValIPI_infep() As WhereParameter
                 Get
-                    Dim where As WhereParameter = New WhereParameter(ColumnNames.ValIPI_infep, Parameters.ValIPI_infep, WhereParameter.Operand.EqualsTo)
+                    Dim where As WhereParameter = New WhereParameter(ColumnNames.ValIPI_infep, Parameters.ValIPI_infep, WhereParameter.Operand.Equal)
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
                     Return where
                 End Get
@@ -1870,7 +1870,7 @@ Public MustInherit Class _ItensNotaFiscalEntProdutoXML
                     Else
                         ' The last argument repeats the table name given to QuerySource in the
                         ' constructor. A rename has to change both places.
-                        where = New JoinCondition(ColumnNames.Identificador_infep, Parameters.Identificador_infep, "", WhereParameter.Operand.EqualsTo, False, Nothing, "ItensNotaFiscalEntProdutoXML")
+                        where = New JoinCondition(ColumnNames.Identificador_infep, Parameters.Identificador_infep, "", WhereParameter.Operand.Equal, False, Nothing, "ItensNotaFiscalEntProdutoXML")
                         Me._clause.AddJoinCondition(where)
                     End If
 
@@ -1884,7 +1884,7 @@ Public MustInherit Class _ItensNotaFiscalEntProdutoXML
                     If (Me._clause.JoinConditions.ContainsKey(ColumnNames.IdentificadorNFe_infep)) Then
                         where = Me._clause.JoinConditions(ColumnNames.IdentificadorNFe_infep)
                     Else
-                        where = New JoinCondition(ColumnNames.IdentificadorNFe_infep, Parameters.IdentificadorNFe_infep, "", WhereParameter.Operand.EqualsTo, False, Nothing, "ItensNotaFiscalEntProdutoXML")
+                        where = New JoinCondition(ColumnNames.IdentificadorNFe_infep, Parameters.IdentificadorNFe_infep, "", WhereParameter.Operand.Equal, False, Nothing, "ItensNotaFiscalEntProdutoXML")
                         Me._clause.AddJoinCondition(where)
                     End If
 
@@ -1898,7 +1898,7 @@ Public MustInherit Class _ItensNotaFiscalEntProdutoXML
                     If (Me._clause.JoinConditions.ContainsKey(ColumnNames.CodigoProd_infep)) Then
                         where = Me._clause.JoinConditions(ColumnNames.CodigoProd_infep)
                     Else
-                        where = New JoinCondition(ColumnNames.CodigoProd_infep, Parameters.CodigoProd_infep, "", WhereParameter.Operand.EqualsTo, False, Nothing, "ItensNotaFiscalEntProdutoXML")
+                        where = New JoinCondition(ColumnNames.CodigoProd_infep, Parameters.CodigoProd_infep, "", WhereParameter.Operand.Equal, False, Nothing, "ItensNotaFiscalEntProdutoXML")
                         Me._clause.AddJoinCondition(where)
                     End If
 
@@ -1912,7 +1912,7 @@ Public MustInherit Class _ItensNotaFiscalEntProdutoXML
                     If (Me._clause.JoinConditions.ContainsKey(ColumnNames.DescrProd_infep)) Then
                         where = Me._clause.JoinConditions(ColumnNames.DescrProd_infep)
                     Else
-                        where = New JoinCondition(ColumnNames.DescrProd_infep, Parameters.DescrProd_infep, "", WhereParameter.Operand.EqualsTo, False, Nothing, "ItensNotaFiscalEntProdutoXML")
+                        where = New JoinCondition(ColumnNames.DescrProd_infep, Parameters.DescrProd_infep, "", WhereParameter.Operand.Equal, False, Nothing, "ItensNotaFiscalEntProdutoXML")
                         Me._clause.AddJoinCondition(where)
                     End If
 
@@ -1926,7 +1926,7 @@ Public MustInherit Class _ItensNotaFiscalEntProdutoXML
                     If (Me._clause.JoinConditions.ContainsKey(ColumnNames.NCM_infep)) Then
                         where = Me._clause.JoinConditions(ColumnNames.NCM_infep)
                     Else
-                        where = New JoinCondition(ColumnNames.NCM_infep, Parameters.NCM_infep, "", WhereParameter.Operand.EqualsTo, False, Nothing, "ItensNotaFiscalEntProdutoXML")
+                        where = New JoinCondition(ColumnNames.NCM_infep, Parameters.NCM_infep, "", WhereParameter.Operand.Equal, False, Nothing, "ItensNotaFiscalEntProdutoXML")
                         Me._clause.AddJoinCondition(where)
                     End If
 
@@ -1940,7 +1940,7 @@ Public MustInherit Class _ItensNotaFiscalEntProdutoXML
                     If (Me._clause.JoinConditions.ContainsKey(ColumnNames.CFOP_infep)) Then
                         where = Me._clause.JoinConditions(ColumnNames.CFOP_infep)
                     Else
-                        where = New JoinCondition(ColumnNames.CFOP_infep, Parameters.CFOP_infep, "", WhereParameter.Operand.EqualsTo, False, Nothing, "ItensNotaFiscalEntProdutoXML")
+                        where = New JoinCondition(ColumnNames.CFOP_infep, Parameters.CFOP_infep, "", WhereParameter.Operand.Equal, False, Nothing, "ItensNotaFiscalEntProdutoXML")
                         Me._clause.AddJoinCondition(where)
                     End If
 
@@ -1954,7 +1954,7 @@ Public MustInherit Class _ItensNotaFiscalEntProdutoXML
                     If (Me._clause.JoinConditions.ContainsKey(ColumnNames.Unid_infep)) Then
                         where = Me._clause.JoinConditions(ColumnNames.Unid_infep)
                     Else
-                        where = New JoinCondition(ColumnNames.Unid_infep, Parameters.Unid_infep, "", WhereParameter.Operand.EqualsTo, False, Nothing, "ItensNotaFiscalEntProdutoXML")
+                        where = New JoinCondition(ColumnNames.Unid_infep, Parameters.Unid_infep, "", WhereParameter.Operand.Equal, False, Nothing, "ItensNotaFiscalEntProdutoXML")
                         Me._clause.AddJoinCondition(where)
                     End If
 
@@ -1968,7 +1968,7 @@ Public MustInherit Class _ItensNotaFiscalEntProdutoXML
                     If (Me._clause.JoinConditions.ContainsKey(ColumnNames.Qtde_infep)) Then
                         where = Me._clause.JoinConditions(ColumnNames.Qtde_infep)
                     Else
-                        where = New JoinCondition(ColumnNames.Qtde_infep, Parameters.Qtde_infep, "", WhereParameter.Operand.EqualsTo, False, Nothing, "ItensNotaFiscalEntProdutoXML")
+                        where = New JoinCondition(ColumnNames.Qtde_infep, Parameters.Qtde_infep, "", WhereParameter.Operand.Equal, False, Nothing, "ItensNotaFiscalEntProdutoXML")
                         Me._clause.AddJoinCondition(where)
                     End If
 
@@ -1982,7 +1982,7 @@ Public MustInherit Class _ItensNotaFiscalEntProdutoXML
                     If (Me._clause.JoinConditions.ContainsKey(ColumnNames.ValUnit_infep)) Then
                         where = Me._clause.JoinConditions(ColumnNames.ValUnit_infep)
                     Else
-                        where = New JoinCondition(ColumnNames.ValUnit_infep, Parameters.ValUnit_infep, "", WhereParameter.Operand.EqualsTo, False, Nothing, "ItensNotaFiscalEntProdutoXML")
+                        where = New JoinCondition(ColumnNames.ValUnit_infep, Parameters.ValUnit_infep, "", WhereParameter.Operand.Equal, False, Nothing, "ItensNotaFiscalEntProdutoXML")
                         Me._clause.AddJoinCondition(where)
                     End If
 
@@ -1996,7 +1996,7 @@ Public MustInherit Class _ItensNotaFiscalEntProdutoXML
                     If (Me._clause.JoinConditions.ContainsKey(ColumnNames.ValTotProd_infep)) Then
                         where = Me._clause.JoinConditions(ColumnNames.ValTotProd_infep)
                     Else
-                        where = New JoinCondition(ColumnNames.ValTotProd_infep, Parameters.ValTotProd_infep, "", WhereParameter.Operand.EqualsTo, False, Nothing, "ItensNotaFiscalEntProdutoXML")
+                        where = New JoinCondition(ColumnNames.ValTotProd_infep, Parameters.ValTotProd_infep, "", WhereParameter.Operand.Equal, False, Nothing, "ItensNotaFiscalEntProdutoXML")
                         Me._clause.AddJoinCondition(where)
                     End If
 
@@ -2010,7 +2010,7 @@ Public MustInherit Class _ItensNotaFiscalEntProdutoXML
                     If (Me._clause.JoinConditions.ContainsKey(ColumnNames.CST_infep)) Then
                         where = Me._clause.JoinConditions(ColumnNames.CST_infep)
                     Else
-                        where = New JoinCondition(ColumnNames.CST_infep, Parameters.CST_infep, "", WhereParameter.Operand.EqualsTo, False, Nothing, "ItensNotaFiscalEntProdutoXML")
+                        where = New JoinCondition(ColumnNames.CST_infep, Parameters.CST_infep, "", WhereParameter.Operand.Equal, False, Nothing, "ItensNotaFiscalEntProdutoXML")
                         Me._clause.AddJoinCondition(where)
                     End If
 
@@ -2024,7 +2024,7 @@ Public MustInherit Class _ItensNotaFiscalEntProdutoXML
                     If (Me._clause.JoinConditions.ContainsKey(ColumnNames.CodigoEAN_infep)) Then
                         where = Me._clause.JoinConditions(ColumnNames.CodigoEAN_infep)
                     Else
-                        where = New JoinCondition(ColumnNames.CodigoEAN_infep, Parameters.CodigoEAN_infep, "", WhereParameter.Operand.EqualsTo, False, Nothing, "ItensNotaFiscalEntProdutoXML")
+                        where = New JoinCondition(ColumnNames.CodigoEAN_infep, Parameters.CodigoEAN_infep, "", WhereParameter.Operand.Equal, False, Nothing, "ItensNotaFiscalEntProdutoXML")
                         Me._clause.AddJoinCondition(where)
                     End If
 
@@ -2038,7 +2038,7 @@ Public MustInherit Class _ItensNotaFiscalEntProdutoXML
                     If (Me._clause.JoinConditions.ContainsKey(ColumnNames.ValBaseICMS_Infep)) Then
                         where = Me._clause.JoinConditions(ColumnNames.ValBaseICMS_Infep)
                     Else
-                        where = New JoinCondition(ColumnNames.ValBaseICMS_Infep, Parameters.ValBaseICMS_Infep, "", WhereParameter.Operand.EqualsTo, False, Nothing, "ItensNotaFiscalEntProdutoXML")
+                        where = New JoinCondition(ColumnNames.ValBaseICMS_Infep, Parameters.ValBaseICMS_Infep, "", WhereParameter.Operand.Equal, False, Nothing, "ItensNotaFiscalEntProdutoXML")
                         Me._clause.AddJoinCondition(where)
                     End If
 
@@ -2052,7 +2052,7 @@ Public MustInherit Class _ItensNotaFiscalEntProdutoXML
                     If (Me._clause.JoinConditions.ContainsKey(ColumnNames.PorcICMS_Infep)) Then
                         where = Me._clause.JoinConditions(ColumnNames.PorcICMS_Infep)
                     Else
-                        where = New JoinCondition(ColumnNames.PorcICMS_Infep, Parameters.PorcICMS_Infep, "", WhereParameter.Operand.EqualsTo, False, Nothing, "ItensNotaFiscalEntProdutoXML")
+                        where = New JoinCondition(ColumnNames.PorcICMS_Infep, Parameters.PorcICMS_Infep, "", WhereParameter.Operand.Equal, False, Nothing, "ItensNotaFiscalEntProdutoXML")
                         Me._clause.AddJoinCondition(where)
                     End If
 
@@ -2066,7 +2066,7 @@ Public MustInherit Class _ItensNotaFiscalEntProdutoXML
                     If (Me._clause.JoinConditions.ContainsKey(ColumnNames.ValICMS_infep)) Then
                         where = Me._clause.JoinConditions(ColumnNames.ValICMS_infep)
                     Else
-                        where = New JoinCondition(ColumnNames.ValICMS_infep, Parameters.ValICMS_infep, "", WhereParameter.Operand.EqualsTo, False, Nothing, "ItensNotaFiscalEntProdutoXML")
+                        where = New JoinCondition(ColumnNames.ValICMS_infep, Parameters.ValICMS_infep, "", WhereParameter.Operand.Equal, False, Nothing, "ItensNotaFiscalEntProdutoXML")
                         Me._clause.AddJoinCondition(where)
                     End If
 
@@ -2080,7 +2080,7 @@ Public MustInherit Class _ItensNotaFiscalEntProdutoXML
                     If (Me._clause.JoinConditions.ContainsKey(ColumnNames.ValBaseIPI_infep)) Then
                         where = Me._clause.JoinConditions(ColumnNames.ValBaseIPI_infep)
                     Else
-                        where = New JoinCondition(ColumnNames.ValBaseIPI_infep, Parameters.ValBaseIPI_infep, "", WhereParameter.Operand.EqualsTo, False, Nothing, "ItensNotaFiscalEntProdutoXML")
+                        where = New JoinCondition(ColumnNames.ValBaseIPI_infep, Parameters.ValBaseIPI_infep, "", WhereParameter.Operand.Equal, False, Nothing, "ItensNotaFiscalEntProdutoXML")
                         Me._clause.AddJoinCondition(where)
                     End If
 
@@ -2094,7 +2094,7 @@ Public MustInherit Class _ItensNotaFiscalEntProdutoXML
                     If (Me._clause.JoinConditions.ContainsKey(ColumnNames.PorcIPI_Infep)) Then
                         where = Me._clause.JoinConditions(ColumnNames.PorcIPI_Infep)
                     Else
-                        where = New JoinCondition(ColumnNames.PorcIPI_Infep, Parameters.PorcIPI_Infep, "", WhereParameter.Operand.EqualsTo, False, Nothing, "ItensNotaFiscalEntProdutoXML")
+                        where = New JoinCondition(ColumnNames.PorcIPI_Infep, Parameters.PorcIPI_Infep, "", WhereParameter.Operand.Equal, False, Nothing, "ItensNotaFiscalEntProdutoXML")
                         Me._clause.AddJoinCondition(where)
                     End If
 
@@ -2108,7 +2108,7 @@ Public MustInherit Class _ItensNotaFiscalEntProdutoXML
                     If (Me._clause.JoinConditions.ContainsKey(ColumnNames.ValIPI_infep)) Then
                         where = Me._clause.JoinConditions(ColumnNames.ValIPI_infep)
                     Else
-                        where = New JoinCondition(ColumnNames.ValIPI_infep, Parameters.ValIPI_infep, "", WhereParameter.Operand.EqualsTo, False, Nothing, "ItensNotaFiscalEntProdutoXML")
+                        where = New JoinCondition(ColumnNames.ValIPI_infep, Parameters.ValIPI_infep, "", WhereParameter.Operand.Equal, False, Nothing, "ItensNotaFiscalEntProdutoXML")
                         Me._clause.AddJoinCondition(where)
                     End If
 
@@ -2319,7 +2319,7 @@ Public MustInherit Class _ItensNotaFiscalEntProdutoXML
             Else
                 ' Unlike the tear-off conditions, a condition created here carries Nothing in
                 ' place of the table name.
-                FromColumn = New JoinCondition(FromColumnName, ColumnParameter, "", WhereParameter.Operand.EqualsTo, False, Nothing, Nothing)
+                FromColumn = New JoinCondition(FromColumnName, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
                 Me._joinparameter.AddJoinCondition(FromColumn)
             End If
 

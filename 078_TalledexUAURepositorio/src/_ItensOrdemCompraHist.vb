@@ -1012,7 +1012,7 @@ Public MustInherit Class _ItensOrdemCompraHist
 
 			Public ReadOnly Property Empresa_IocH() As WhereParameter
 				Get
-					Dim where As WhereParameter = New WhereParameter(ColumnNames.Empresa_IocH, _ItensOrdemCompraHist.Parameters.Empresa_IocH, WhereParameter.Operand.EQ)
+					Dim where As WhereParameter = New WhereParameter(ColumnNames.Empresa_IocH, _ItensOrdemCompraHist.Parameters.Empresa_IocH, WhereParameter.Operand.Equal)
 					Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
 					Return where
 				End Get
@@ -1021,7 +1021,7 @@ Public MustInherit Class _ItensOrdemCompraHist
 
 			Public ReadOnly Property Obra_IocH() As WhereParameter
 				Get
-					Dim where As WhereParameter = New WhereParameter(ColumnNames.Obra_IocH, _ItensOrdemCompraHist.Parameters.Obra_IocH, WhereParameter.Operand.EQ)
+					Dim where As WhereParameter = New WhereParameter(ColumnNames.Obra_IocH, _ItensOrdemCompraHist.Parameters.Obra_IocH, WhereParameter.Operand.Equal)
 					Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
 					Return where
 				End Get
@@ -1030,7 +1030,7 @@ Public MustInherit Class _ItensOrdemCompraHist
 
 			Public ReadOnly Property NumeroOC_IocH() As WhereParameter
 				Get
-					Dim where As WhereParameter = New WhereParameter(ColumnNames.NumeroOC_IocH, _ItensOrdemCompraHist.Parameters.NumeroOC_IocH, WhereParameter.Operand.EQ)
+					Dim where As WhereParameter = New WhereParameter(ColumnNames.NumeroOC_IocH, _ItensOrdemCompraHist.Parameters.NumeroOC_IocH, WhereParameter.Operand.Equal)
 					Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
 					Return where
 				End Get
@@ -1039,7 +1039,7 @@ Public MustInherit Class _ItensOrdemCompraHist
 
 			Public ReadOnly Property Item_IocH() As WhereParameter
 				Get
-					Dim where As WhereParameter = New WhereParameter(ColumnNames.Item_IocH, _ItensOrdemCompraHist.Parameters.Item_IocH, WhereParameter.Operand.EQ)
+					Dim where As WhereParameter = New WhereParameter(ColumnNames.Item_IocH, _ItensOrdemCompraHist.Parameters.Item_IocH, WhereParameter.Operand.Equal)
 					Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
 					Return where
 				End Get
@@ -1048,7 +1048,7 @@ Public MustInherit Class _ItensOrdemCompraHist
 
 			Public ReadOnly Property CodInsumo_IocH() As WhereParameter
 				Get
-					Dim where As WhereParameter = New WhereParameter(ColumnNames.CodInsumo_IocH, _ItensOrdemCompraHist.Parameters.CodInsumo_IocH, WhereParameter.Operand.EQ)
+					Dim where As WhereParameter = New WhereParameter(ColumnNames.CodInsumo_IocH, _ItensOrdemCompraHist.Parameters.CodInsumo_IocH, WhereParameter.Operand.Equal)
 					Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
 					Return where
 				End Get
@@ -1057,7 +1057,7 @@ Public MustInherit Class _ItensOrdemCompraHist
 
 			Public ReadOnly Property Num_IocH() As WhereParameter
 				Get
-					Dim where As WhereParameter = New WhereParameter(ColumnNames.Num_IocH, _ItensOrdemCompraHist.Parameters.Num_IocH, WhereParameter.Operand.EQ)
+					Dim where As WhereParameter = New WhereParameter(ColumnNames.Num_IocH, _ItensOrdemCompraHist.Parameters.Num_IocH, WhereParameter.Operand.Equal)
 					Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
 					Return where
 				End Get
@@ -1066,7 +1066,7 @@ Public MustInherit Class _ItensOrdemCompraHist
 
 			Public ReadOnly Property Preco_IocH() As WhereParameter
 				Get
-					Dim where As WhereParameter = New WhereParameter(ColumnNames.Preco_IocH, _ItensOrdemCompraHist.Parameters.Preco_IocH, WhereParameter.Operand.EQ)
+					Dim where As WhereParameter = New WhereParameter(ColumnNames.Preco_IocH, _ItensOrdemCompraHist.Parameters.Preco_IocH, WhereParameter.Operand.Equal)
 					Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
 					Return where
 				End Get
@@ -1075,7 +1075,7 @@ Public MustInherit Class _ItensOrdemCompraHist
 
 			Public ReadOnly Property UsrCad_IocH() As WhereParameter
 				Get
-					Dim where As WhereParameter = New WhereParameter(ColumnNames.UsrCad_IocH, _ItensOrdemCompraHist.Parameters.UsrCad_IocH, WhereParameter.Operand.EQ)
+					Dim where As WhereParameter = New WhereParameter(ColumnNames.UsrCad_IocH, _ItensOrdemCompraHist.Parameters.UsrCad_IocH, WhereParameter.Operand.Equal)
 					Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
 					Return where
 				End Get
@@ -1084,7 +1084,7 @@ Public MustInherit Class _ItensOrdemCompraHist
 
 			Public ReadOnly Property DataCad_IocH() As WhereParameter
 				Get
-					Dim where As WhereParameter = New WhereParameter(ColumnNames.DataCad_IocH, _ItensOrdemCompraHist.Parameters.DataCad_IocH, WhereParameter.Operand.EQ)
+					Dim where As WhereParameter = New WhereParameter(ColumnNames.DataCad_IocH, _ItensOrdemCompraHist.Parameters.DataCad_IocH, WhereParameter.Operand.Equal)
 					Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
 					Return where
 				End Get
@@ -1598,7 +1598,7 @@ Public MustInherit Class _ItensOrdemCompraHist
 					If (_clause.JoinConditions.ContainsKey("Empresa_IocH")) Then
 						jc = _clause.JoinConditions("Empresa_IocH")
 					Else
-						jc = New JoinCondition(ColumnNames.Empresa_IocH, _ItensOrdemCompraHist.Parameters.Empresa_IocH, "", WhereParameter.Operand.EQ, False, Nothing, "ItensOrdemCompraHist")
+						jc = New JoinCondition(ColumnNames.Empresa_IocH, _ItensOrdemCompraHist.Parameters.Empresa_IocH, "", WhereParameter.Operand.Equal, False, Nothing, "ItensOrdemCompraHist")
 						_clause.AddJoinCondition(jc)
 					End If
                    return jc
@@ -1612,7 +1612,7 @@ Public MustInherit Class _ItensOrdemCompraHist
 					If (_clause.JoinConditions.ContainsKey("Obra_IocH")) Then
 						jc = _clause.JoinConditions("Obra_IocH")
 					Else
-						jc = New JoinCondition(ColumnNames.Obra_IocH, _ItensOrdemCompraHist.Parameters.Obra_IocH, "", WhereParameter.Operand.EQ, False, Nothing, "ItensOrdemCompraHist")
+						jc = New JoinCondition(ColumnNames.Obra_IocH, _ItensOrdemCompraHist.Parameters.Obra_IocH, "", WhereParameter.Operand.Equal, False, Nothing, "ItensOrdemCompraHist")
 						_clause.AddJoinCondition(jc)
 					End If
                    return jc
@@ -1626,7 +1626,7 @@ Public MustInherit Class _ItensOrdemCompraHist
 					If (_clause.JoinConditions.ContainsKey("NumeroOC_IocH")) Then
 						jc = _clause.JoinConditions("NumeroOC_IocH")
 					Else
-						jc = New JoinCondition(ColumnNames.NumeroOC_IocH, _ItensOrdemCompraHist.Parameters.NumeroOC_IocH, "", WhereParameter.Operand.EQ, False, Nothing, "ItensOrdemCompraHist")
+						jc = New JoinCondition(ColumnNames.NumeroOC_IocH, _ItensOrdemCompraHist.Parameters.NumeroOC_IocH, "", WhereParameter.Operand.Equal, False, Nothing, "ItensOrdemCompraHist")
 						_clause.AddJoinCondition(jc)
 					End If
                    return jc
@@ -1640,7 +1640,7 @@ Public MustInherit Class _ItensOrdemCompraHist
 					If (_clause.JoinConditions.ContainsKey("Item_IocH")) Then
 						jc = _clause.JoinConditions("Item_IocH")
 					Else
-						jc = New JoinCondition(ColumnNames.Item_IocH, _ItensOrdemCompraHist.Parameters.Item_IocH, "", WhereParameter.Operand.EQ, False, Nothing, "ItensOrdemCompraHist")
+						jc = New JoinCondition(ColumnNames.Item_IocH, _ItensOrdemCompraHist.Parameters.Item_IocH, "", WhereParameter.Operand.Equal, False, Nothing, "ItensOrdemCompraHist")
 						_clause.AddJoinCondition(jc)
 					End If
                    return jc
@@ -1654,7 +1654,7 @@ Public MustInherit Class _ItensOrdemCompraHist
 					If (_clause.JoinConditions.ContainsKey("CodInsumo_IocH")) Then
 						jc = _clause.JoinConditions("CodInsumo_IocH")
 					Else
-						jc = New JoinCondition(ColumnNames.CodInsumo_IocH, _ItensOrdemCompraHist.Parameters.CodInsumo_IocH, "", WhereParameter.Operand.EQ, False, Nothing, "ItensOrdemCompraHist")
+						jc = New JoinCondition(ColumnNames.CodInsumo_IocH, _ItensOrdemCompraHist.Parameters.CodInsumo_IocH, "", WhereParameter.Operand.Equal, False, Nothing, "ItensOrdemCompraHist")
 						_clause.AddJoinCondition(jc)
 					End If
                    return jc
@@ -1668,7 +1668,7 @@ Public MustInherit Class _ItensOrdemCompraHist
 					If (_clause.JoinConditions.ContainsKey("Num_IocH")) Then
 						jc = _clause.JoinConditions("Num_IocH")
 					Else
-						jc = New JoinCondition(ColumnNames.Num_IocH, _ItensOrdemCompraHist.Parameters.Num_IocH, "", WhereParameter.Operand.EQ, False, Nothing, "ItensOrdemCompraHist")
+						jc = New JoinCondition(ColumnNames.Num_IocH, _ItensOrdemCompraHist.Parameters.Num_IocH, "", WhereParameter.Operand.Equal, False, Nothing, "ItensOrdemCompraHist")
 						_clause.AddJoinCondition(jc)
 					End If
                    return jc
@@ -1682,7 +1682,7 @@ Public MustInherit Class _ItensOrdemCompraHist
 					If (_clause.JoinConditions.ContainsKey("Preco_IocH")) Then
 						jc = _clause.JoinConditions("Preco_IocH")
 					Else
-						jc = New JoinCondition(ColumnNames.Preco_IocH, _ItensOrdemCompraHist.Parameters.Preco_IocH, "", WhereParameter.Operand.EQ, False, Nothing, "ItensOrdemCompraHist")
+						jc = New JoinCondition(ColumnNames.Preco_IocH, _ItensOrdemCompraHist.Parameters.Preco_IocH, "", WhereParameter.Operand.Equal, False, Nothing, "ItensOrdemCompraHist")
 						_clause.AddJoinCondition(jc)
 					End If
                    return jc
@@ -1696,7 +1696,7 @@ Public MustInherit Class _ItensOrdemCompraHist
 					If (_clause.JoinConditions.ContainsKey("UsrCad_IocH")) Then
 						jc = _clause.JoinConditions("UsrCad_IocH")
 					Else
-						jc = New JoinCondition(ColumnNames.UsrCad_IocH, _ItensOrdemCompraHist.Parameters.UsrCad_IocH, "", WhereParameter.Operand.EQ, False, Nothing, "ItensOrdemCompraHist")
+						jc = New JoinCondition(ColumnNames.UsrCad_IocH, _ItensOrdemCompraHist.Parameters.UsrCad_IocH, "", WhereParameter.Operand.Equal, False, Nothing, "ItensOrdemCompraHist")
 						_clause.AddJoinCondition(jc)
 					End If
                    return jc
@@ -1710,7 +1710,7 @@ Public MustInherit Class _ItensOrdemCompraHist
 					If (_clause.JoinConditions.ContainsKey("DataCad_IocH")) Then
 						jc = _clause.JoinConditions("DataCad_IocH")
 					Else
-						jc = New JoinCondition(ColumnNames.DataCad_IocH, _ItensOrdemCompraHist.Parameters.DataCad_IocH, "", WhereParameter.Operand.EQ, False, Nothing, "ItensOrdemCompraHist")
+						jc = New JoinCondition(ColumnNames.DataCad_IocH, _ItensOrdemCompraHist.Parameters.DataCad_IocH, "", WhereParameter.Operand.Equal, False, Nothing, "ItensOrdemCompraHist")
 						_clause.AddJoinCondition(jc)
 					End If
                    return jc

@@ -978,7 +978,7 @@ Public MustInherit Class _ItensSolicitacaoAprovacaoPlanejamento
 				Get
 					' All tear-off conditions start as _Equal. Callers change the operand and
 					' value on the returned WhereParameter before loading.
-					Dim where As WhereParameter = New WhereParameter(ColumnNames.Num_isap, Parameters.Num_isap, WhereParameter.Operand._Equal)
+					Dim where As WhereParameter = New WhereParameter(ColumnNames.Num_isap, Parameters.Num_isap, WhereParameter.Operand.Equal)
 					' The condition is tied to QuerySource, so it filters this table even when
 					' joins are present.
 					Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
@@ -988,7 +988,7 @@ Public MustInherit Class _ItensSolicitacaoAprovacaoPlanejamento
 
 			Public ReadOnly Property Empresa_isap() As WhereParameter
 				Get
-					Dim where As WhereParameter = New WhereParameter(ColumnNames.Empresa_isap, Parameters.Empresa_isap, WhereParameter.Operand._Equal)
+					Dim where As WhereParameter = New WhereParameter(ColumnNames.Empresa_isap, Parameters.Empresa_isap, WhereParameter.Operand.Equal)
 					Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
 					Return where
 				End Get
@@ -996,7 +996,7 @@ Public MustInherit Class _ItensSolicitacaoAprovacaoPlanejamento
 
 			Public ReadOnly Property Obra_isap() As WhereParameter
 				Get
-					Dim where As WhereParameter = New WhereParameter(ColumnNames.Obra_isap, Parameters.Obra_isap, WhereParameter.Operand._Equal)
+					Dim where As WhereParameter = New WhereParameter(ColumnNames.Obra_isap, Parameters.Obra_isap, WhereParameter.Operand.Equal)
 					Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
 					Return where
 				End Get
@@ -1004,7 +1004,7 @@ Public MustInherit Class _ItensSolicitacaoAprovacaoPlanejamento
 
 			Public ReadOnly Property PLMes_isap() As WhereParameter
 				Get
-					Dim where As WhereParameter = New WhereParameter(ColumnNames.PLMes_isap, Parameters.PLMes_isap, WhereParameter.Operand._Equal)
+					Dim where As WhereParameter = New WhereParameter(ColumnNames.PLMes_isap, Parameters.PLMes_isap, WhereParameter.Operand.Equal)
 					Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
 					Return where
 				End Get
@@ -1012,7 +1012,7 @@ Public MustInherit Class _ItensSolicitacaoAprovacaoPlanejamento
 
 			Public ReadOnly Property Ins_isap() As WhereParameter
 				Get
-					Dim where As WhereParameter = New WhereParameter(ColumnNames.Ins_isap, Parameters.Ins_isap, WhereParameter.Operand._Equal)
+					Dim where As WhereParameter = New WhereParameter(ColumnNames.Ins_isap, Parameters.Ins_isap, WhereParameter.Operand.Equal)
 					Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
 					Return where
 				End Get
@@ -1020,7 +1020,7 @@ Public MustInherit Class _ItensSolicitacaoAprovacaoPlanejamento
 
 			Public ReadOnly Property Item_isap() As WhereParameter
 				Get
-					Dim where As WhereParameter = New WhereParameter(ColumnNames.Item_isap, Parameters.Item_isap, WhereParameter.Operand._Equal)
+					Dim where As WhereParameter = New WhereParameter(ColumnNames.Item_isap, Parameters.Item_isap, WhereParameter.Operand.Equal)
 					Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
 					Return where
 				End Get
@@ -1028,7 +1028,7 @@ Public MustInherit Class _ItensSolicitacaoAprovacaoPlanejamento
 
 			Public ReadOnly Property Comp_isap() As WhereParameter
 				Get
-					Dim where As WhereParameter = New WhereParameter(ColumnNames.Comp_isap, Parameters.Comp_isap, WhereParameter.Operand._Equal)
+					Dim where As WhereParameter = New WhereParameter(ColumnNames.Comp_isap, Parameters.Comp_isap, WhereParameter.Operand.Equal)
 					Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
 					Return where
 				End Get
@@ -1036,7 +1036,7 @@ Public MustInherit Class _ItensSolicitacaoAprovacaoPlanejamento
 
 			Public ReadOnly Property Prod_isap() As WhereParameter
 				Get
-					Dim where As WhereParameter = New WhereParameter(ColumnNames.Prod_isap, Parameters.Prod_isap, WhereParameter.Operand._Equal)
+					Dim where As WhereParameter = New WhereParameter(ColumnNames.Prod_isap, Parameters.Prod_isap, WhereParameter.Operand.Equal)
 					Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
 					Return where
 				End Get
@@ -1044,7 +1044,7 @@ Public MustInherit Class _ItensSolicitacaoAprovacaoPlanejamento
 
 			Public ReadOnly Property Contrato_isap() As WhereParameter
 				Get
-					Dim where As WhereParameter = New WhereParameter(ColumnNames.Contrato_isap, Parameters.Contrato_isap, WhereParameter.Operand._Equal)
+					Dim where As WhereParameter = New WhereParameter(ColumnNames.Contrato_isap, Parameters.Contrato_isap, WhereParameter.Operand.Equal)
 					Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
 					Return where
 				End Get
@@ -1052,7 +1052,7 @@ Public MustInherit Class _ItensSolicitacaoAprovacaoPlanejamento
 
 			Public ReadOnly Property NumSap_isap() As WhereParameter
 				Get
-					Dim where As WhereParameter = New WhereParameter(ColumnNames.NumSap_isap, Parameters.NumSap_isap, WhereParameter.Operand._Equal)
+					Dim where As WhereParameter = New WhereParameter(ColumnNames.NumSap_isap, Parameters.NumSap_isap, WhereParameter.Operand.Equal)
 					Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
 					Return where
 				End Get
@@ -1060,7 +1060,7 @@ Public MustInherit Class _ItensSolicitacaoAprovacaoPlanejamento
 
 			Public ReadOnly Property Observacao_isap() As WhereParameter
 				Get
-					Dim where As WhereParameter = New WhereParameter(ColumnNames.Observacao_isap, Parameters.Observacao_isap, WhereParameter.Operand._Equal)
+					Dim where As WhereParameter = New WhereParameter(ColumnNames.Observacao_isap, Parameters.Observacao_isap, WhereParameter.Operand.Equal)
 					Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
 					Return where
 				End Get
@@ -1068,7 +1068,7 @@ Public MustInherit Class _ItensSolicitacaoAprovacaoPlanejamento
 
 			Public ReadOnly Property TotalPlanejado_isap() As WhereParameter
 				Get
-					Dim where As WhereParameter = New WhereParameter(ColumnNames.TotalPlanejado_isap, Parameters.TotalPlanejado_isap, WhereParameter.Operand._Equal)
+					Dim where As WhereParameter = New WhereParameter(ColumnNames.TotalPlanejado_isap, Parameters.TotalPlanejado_isap, WhereParameter.Operand.Equal)
 					Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
 					Return where
 				End Get
@@ -1076,7 +1076,7 @@ Public MustInherit Class _ItensSolicitacaoAprovacaoPlanejamento
 
 			Public ReadOnly Property SaldoPlanejado_isap() As WhereParameter
 				Get
-					Dim where As WhereParameter = New WhereParameter(ColumnNames.SaldoPlanejado_isap, Parameters.SaldoPlanejado_isap, WhereParameter.Operand._Equal)
+					Dim where As WhereParameter = New WhereParameter(ColumnNames.SaldoPlanejado_isap, Parameters.SaldoPlanejado_isap, WhereParameter.Operand.Equal)
 					Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
 					Return where
 				End Get
@@ -1084,7 +1084,7 @@ Public MustInherit Class _ItensSolicitacaoAprovacaoPlanejamento
 
 			Public ReadOnly Property ValorSolicitado_isap() As WhereParameter
 				Get
-					Dim where As WhereParameter = New WhereParameter(ColumnNames.ValorSolicitado_isap, Parameters.ValorSolicitado_isap, WhereParameter.Operand._Equal)
+					Dim where As WhereParameter = New WhereParameter(ColumnNames.ValorSolicitado_isap, Parameters.ValorSolicitado_isap, WhereParameter.Operand.Equal)
 					Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
 					Return where
 				End Get
@@ -1092,7 +1092,7 @@ Public MustInherit Class _ItensSolicitacaoAprovacaoPlanejamento
 
 			Public ReadOnly Property ValorAprovado_isap() As WhereParameter
 				Get
-					Dim where As WhereParameter = New WhereParameter(ColumnNames.ValorAprovado_isap, Parameters.ValorAprovado_isap, WhereParameter.Operand._Equal)
+					Dim where As WhereParameter = New WhereParameter(ColumnNames.ValorAprovado_isap, Parameters.ValorAprovado_isap, WhereParameter.Operand.Equal)
 					Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
 					Return where
 				End Get
@@ -1100,7 +1100,7 @@ Public MustInherit Class _ItensSolicitacaoAprovacaoPlanejamento
 
 			Public ReadOnly Property QdadeAnterior_isap() As WhereParameter
 				Get
-					Dim where As WhereParameter = New WhereParameter(ColumnNames.QdadeAnterior_isap, Parameters.QdadeAnterior_isap, WhereParameter.Operand._Equal)
+					Dim where As WhereParameter = New WhereParameter(ColumnNames.QdadeAnterior_isap, Parameters.QdadeAnterior_isap, WhereParameter.Operand.Equal)
 					Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
 					Return where
 				End Get
@@ -1108,7 +1108,7 @@ Public MustInherit Class _ItensSolicitacaoAprovacaoPlanejamento
 
 			Public ReadOnly Property QdadeSolicitada_isap() As WhereParameter
 				Get
-					Dim where As WhereParameter = New WhereParameter(ColumnNames.QdadeSolicitada_isap, Parameters.QdadeSolicitada_isap, WhereParameter.Operand._Equal)
+					Dim where As WhereParameter = New WhereParameter(ColumnNames.QdadeSolicitada_isap, Parameters.QdadeSolicitada_isap, WhereParameter.Operand.Equal)
 					Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
 					Return where
 				End Get
@@ -1116,7 +1116,7 @@ Public MustInherit Class _ItensSolicitacaoAprovacaoPlanejamento
 
 			Public ReadOnly Property QdadeAprovada_isap() As WhereParameter
 				Get
-					Dim where As WhereParameter = New WhereParameter(ColumnNames.QdadeAprovada_isap, Parameters.QdadeAprovada_isap, WhereParameter.Operand._Equal)
+					Dim where As WhereParameter = New WhereParameter(ColumnNames.QdadeAprovada_isap, Parameters.QdadeAprovada_isap, WhereParameter.Operand.Equal)
 					Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
 					Return where
 				End Get
@@ -1124,7 +1124,7 @@ Public MustInherit Class _ItensSolicitacaoAprovacaoPlanejamento
 
 			Public ReadOnly Property CoefAnterior_isap() As WhereParameter
 				Get
-					Dim where As WhereParameter = New WhereParameter(ColumnNames.CoefAnterior_isap, Parameters.CoefAnterior_isap, WhereParameter.Operand._Equal)
+					Dim where As WhereParameter = New WhereParameter(ColumnNames.CoefAnterior_isap, Parameters.CoefAnterior_isap, WhereParameter.Operand.Equal)
 					Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
 					Return where
 				End Get
@@ -1132,7 +1132,7 @@ Public MustInherit Class _ItensSolicitacaoAprovacaoPlanejamento
 
 			Public ReadOnly Property CoefSolicitado_isap() As WhereParameter
 				Get
-					Dim where As WhereParameter = New WhereParameter(ColumnNames.CoefSolicitado_isap, Parameters.CoefSolicitado_isap, WhereParameter.Operand._Equal)
+					Dim where As WhereParameter = New WhereParameter(ColumnNames.CoefSolicitado_isap, Parameters.CoefSolicitado_isap, WhereParameter.Operand.Equal)
 					Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
 					Return where
 				End Get
@@ -1140,7 +1140,7 @@ Public MustInherit Class _ItensSolicitacaoAprovacaoPlanejamento
 
 			Public ReadOnly Property CoefAprovado_isap() As WhereParameter
 				Get
-					Dim where As WhereParameter = New WhereParameter(ColumnNames.CoefAprovado_isap, Parameters.CoefAprovado_isap, WhereParameter.Operand._Equal)
+					Dim where As WhereParameter = New WhereParameter(ColumnNames.CoefAprovado_isap, Parameters.CoefAprovado_isap, WhereParameter.Operand.Equal)
 					Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
 					Return where
 				End Get
@@ -1148,7 +1148,7 @@ Public MustInherit Class _ItensSolicitacaoAprovacaoPlanejamento
 
 			Public ReadOnly Property PrecoAnterior_isap() As WhereParameter
 				Get
-					Dim where As WhereParameter = New WhereParameter(ColumnNames.PrecoAnterior_isap, Parameters.PrecoAnterior_isap, WhereParameter.Operand._Equal)
+					Dim where As WhereParameter = New WhereParameter(ColumnNames.PrecoAnterior_isap, Parameters.PrecoAnterior_isap, WhereParameter.Operand.Equal)
 					Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
 					Return where
 				End Get
@@ -1156,7 +1156,7 @@ Public MustInherit Class _ItensSolicitacaoAprovacaoPlanejamento
 
 			Public ReadOnly Property PrecoSolicitado_isap() As WhereParameter
 				Get
-					Dim where As WhereParameter = New WhereParameter(ColumnNames.PrecoSolicitado_isap, Parameters.PrecoSolicitado_isap, WhereParameter.Operand._Equal)
+					Dim where As WhereParameter = New WhereParameter(ColumnNames.PrecoSolicitado_isap, Parameters.PrecoSolicitado_isap, WhereParameter.Operand.Equal)
 					Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
 					Return where
 				End Get
@@ -1164,7 +1164,7 @@ Public MustInherit Class _ItensSolicitacaoAprovacaoPlanejamento
 
 			Public ReadOnly Property PrecoAprovado_isap() As WhereParameter
 				Get
-					Dim where As WhereParameter = New WhereParameter(ColumnNames.PrecoAprovado_isap, Parameters.PrecoAprovado_isap, WhereParameter.Operand._Equal)
+					Dim where As WhereParameter = New WhereParameter(ColumnNames.PrecoAprovado_isap, Parameters.PrecoAprovado_isap, WhereParameter.Operand.Equal)
 					Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
 					Return where
 				End Get
@@ -1172,7 +1172,7 @@ Public MustInherit Class _ItensSolicitacaoAprovacaoPlanejamento
 
 			Public ReadOnly Property ReajusteSolicitacao_isap() As WhereParameter
 				Get
-					Dim where As WhereParameter = New WhereParameter(ColumnNames.ReajusteSolicitacao_isap, Parameters.ReajusteSolicitacao_isap, WhereParameter.Operand._Equal)
+					Dim where As WhereParameter = New WhereParameter(ColumnNames.ReajusteSolicitacao_isap, Parameters.ReajusteSolicitacao_isap, WhereParameter.Operand.Equal)
 					Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
 					Return where
 				End Get
@@ -1180,7 +1180,7 @@ Public MustInherit Class _ItensSolicitacaoAprovacaoPlanejamento
 
 			Public ReadOnly Property Anexo_isap() As WhereParameter
 				Get
-					Dim where As WhereParameter = New WhereParameter(ColumnNames.Anexo_isap, Parameters.Anexo_isap, WhereParameter.Operand._Equal)
+					Dim where As WhereParameter = New WhereParameter(ColumnNames.Anexo_isap, Parameters.Anexo_isap, WhereParameter.Operand.Equal)
 					Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
 					Return where
 				End Get
@@ -1188,7 +1188,7 @@ Public MustInherit Class _ItensSolicitacaoAprovacaoPlanejamento
 
 			Public ReadOnly Property SelecaoAprovacao_isap() As WhereParameter
 				Get
-					Dim where As WhereParameter = New WhereParameter(ColumnNames.SelecaoAprovacao_isap, Parameters.SelecaoAprovacao_isap, WhereParameter.Operand._Equal)
+					Dim where As WhereParameter = New WhereParameter(ColumnNames.SelecaoAprovacao_isap, Parameters.SelecaoAprovacao_isap, WhereParameter.Operand.Equal)
 					Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
 					Return where
 				End Get
@@ -2405,7 +2405,7 @@ Public MustInherit Class _ItensSolicitacaoAprovacaoPlanejamento
 				result = Me._joinparameter.JoinConditions(ColumnName)
 			Else
 				' New conditions start with an empty value and no owning table name.
-				result = New JoinCondition(ColumnName, ColumnParameter, String.Empty, WhereParameter.Operand._Equal, False, Nothing, Nothing)
+				result = New JoinCondition(ColumnName, ColumnParameter, String.Empty, WhereParameter.Operand.Equal, False, Nothing, Nothing)
 				me._joinparameter.AddJoinCondition(result)
 			End If
 			
@@ -2681,7 +2681,7 @@ Public MustInherit Class _ItensSolicitacaoAprovacaoPlanejamento
 					Else
 						' The last argument ties the condition to this table, which separates
 						' this side of the join from the joined table.
-						Dim where As JoinCondition = new JoinCondition(ColumnNames.Num_isap, Parameters.Num_isap, "", WhereParameter.Operand._Equal, False, Nothing, "ItensSolicitacaoAprovacaoPlanejamento")
+						Dim where As JoinCondition = new JoinCondition(ColumnNames.Num_isap, Parameters.Num_isap, "", WhereParameter.Operand.Equal, False, Nothing, "ItensSolicitacaoAprovacaoPlanejamento")
 						Me._clause.AddJoinCondition(where)
 						Return where
 					End If
@@ -2693,7 +2693,7 @@ Public MustInherit Class _ItensSolicitacaoAprovacaoPlanejamento
 					If Me._clause.JoinConditions.ContainsKey(ColumnNames.Empresa_isap) Then
 						Return Me._clause.JoinConditions(ColumnNames.Empresa_isap)
 					Else
-						Dim where As JoinCondition = new JoinCondition(ColumnNames.Empresa_isap, Parameters.Empresa_isap, "", WhereParameter.Operand._Equal, False, Nothing, "ItensSolicitacaoAprovacaoPlanejamento")
+						Dim where As JoinCondition = new JoinCondition(ColumnNames.Empresa_isap, Parameters.Empresa_isap, "", WhereParameter.Operand.Equal, False, Nothing, "ItensSolicitacaoAprovacaoPlanejamento")
 						Me._clause.AddJoinCondition(where)
 						Return where
 					End If
@@ -2705,7 +2705,7 @@ Public MustInherit Class _ItensSolicitacaoAprovacaoPlanejamento
 					If Me._clause.JoinConditions.ContainsKey(ColumnNames.Obra_isap) Then
 						Return Me._clause.JoinConditions(ColumnNames.Obra_isap)
 					Else
-						Dim where As JoinCondition = new JoinCondition(ColumnNames.Obra_isap, Parameters.Obra_isap, "", WhereParameter.Operand._Equal, False, Nothing, "ItensSolicitacaoAprovacaoPlanejamento")
+						Dim where As JoinCondition = new JoinCondition(ColumnNames.Obra_isap, Parameters.Obra_isap, "", WhereParameter.Operand.Equal, False, Nothing, "ItensSolicitacaoAprovacaoPlanejamento")
 						Me._clause.AddJoinCondition(where)
 						Return where
 					End If
@@ -2717,7 +2717,7 @@ Public MustInherit Class _ItensSolicitacaoAprovacaoPlanejamento
 					If Me._clause.JoinConditions.ContainsKey(ColumnNames.PLMes_isap) Then
 						Return Me._clause.JoinConditions(ColumnNames.PLMes_isap)
 					Else
-						Dim where As JoinCondition = new JoinCondition(ColumnNames.PLMes_isap, Parameters.PLMes_isap, "", WhereParameter.Operand._Equal, False, Nothing, "ItensSolicitacaoAprovacaoPlanejamento")
+						Dim where As JoinCondition = new JoinCondition(ColumnNames.PLMes_isap, Parameters.PLMes_isap, "", WhereParameter.Operand.Equal, False, Nothing, "ItensSolicitacaoAprovacaoPlanejamento")
 						Me._clause.AddJoinCondition(where)
 						Return where
 					End If
@@ -2729,7 +2729,7 @@ Public MustInherit Class _ItensSolicitacaoAprovacaoPlanejamento
 					If Me._clause.JoinConditions.ContainsKey(ColumnNames.Ins_isap) Then
 						Return Me._clause.JoinConditions(ColumnNames.Ins_isap)
 					Else
-						Dim where As JoinCondition = new JoinCondition(ColumnNames.Ins_isap, Parameters.Ins_isap, "", WhereParameter.Operand._Equal, False, Nothing, "ItensSolicitacaoAprovacaoPlanejamento")
+						Dim where As JoinCondition = new JoinCondition(ColumnNames.Ins_isap, Parameters.Ins_isap, "", WhereParameter.Operand.Equal, False, Nothing, "ItensSolicitacaoAprovacaoPlanejamento")
 						Me._clause.AddJoinCondition(where)
 						Return where
 					End If
@@ -2741,7 +2741,7 @@ Public MustInherit Class _ItensSolicitacaoAprovacaoPlanejamento
 					If Me._clause.JoinConditions.ContainsKey(ColumnNames.Item_isap) Then
 						Return Me._clause.JoinConditions(ColumnNames.Item_isap)
 					Else
-						Dim where As JoinCondition = new JoinCondition(ColumnNames.Item_isap, Parameters.Item_isap, "", WhereParameter.Operand._Equal, False, Nothing, "ItensSolicitacaoAprovacaoPlanejamento")
+						Dim where As JoinCondition = new JoinCondition(ColumnNames.Item_isap, Parameters.Item_isap, "", WhereParameter.Operand.Equal, False, Nothing, "ItensSolicitacaoAprovacaoPlanejamento")
 						Me._clause.AddJoinCondition(where)
 						Return where
 					End If
@@ -2753,7 +2753,7 @@ Public MustInherit Class _ItensSolicitacaoAprovacaoPlanejamento
 					If Me._clause.JoinConditions.ContainsKey(ColumnNames.Comp_isap) Then
 						Return Me._clause.JoinConditions(ColumnNames.Comp_isap)
 					Else
-						Dim where As JoinCondition = new JoinCondition(ColumnNames.Comp_isap, Parameters.Comp_isap, "", WhereParameter.Operand._Equal, False, Nothing, "ItensSolicitacaoAprovacaoPlanejamento")
+						Dim where As JoinCondition = new JoinCondition(ColumnNames.Comp_isap, Parameters.Comp_isap, "", WhereParameter.Operand.Equal, False, Nothing, "ItensSolicitacaoAprovacaoPlanejamento")
 						Me._clause.AddJoinCondition(where)
 						Return where
 					End If
@@ -2765,7 +2765,7 @@ Public MustInherit Class _ItensSolicitacaoAprovacaoPlanejamento
 					If Me._clause.JoinConditions.ContainsKey(ColumnNames.Prod_isap) Then
 						Return Me._clause.JoinConditions(ColumnNames.Prod_isap)
 					Else
-						Dim where As JoinCondition = new JoinCondition(ColumnNames.Prod_isap, Parameters.Prod_isap, "", WhereParameter.Operand._Equal, False, Nothing, "ItensSolicitacaoAprovacaoPlanejamento")
+						Dim where As JoinCondition = new JoinCondition(ColumnNames.Prod_isap, Parameters.Prod_isap, "", WhereParameter.Operand.Equal, False, Nothing, "ItensSolicitacaoAprovacaoPlanejamento")
 						Me._clause.AddJoinCondition(where)
 						Return where
 					End If
@@ -2777,7 +2777,7 @@ Public MustInherit Class _ItensSolicitacaoAprovacaoPlanejamento
 					If Me._clause.JoinConditions.ContainsKey(ColumnNames.Contrato_isap) Then
 						Return Me._clause.JoinConditions(ColumnNames.Contrato_isap)
 					Else
-						Dim where As JoinCondition = new JoinCondition(ColumnNames.Contrato_isap, Parameters.Contrato_isap, "", WhereParameter.Operand._Equal, False, Nothing, "ItensSolicitacaoAprovacaoPlanejamento")
+						Dim where As JoinCondition = new JoinCondition(ColumnNames.Contrato_isap, Parameters.Contrato_isap, "", WhereParameter.Operand.Equal, False, Nothing, "ItensSolicitacaoAprovacaoPlanejamento")
 						Me._clause.AddJoinCondition(where)
 						Return where
 					End If
@@ -2789,7 +2789,7 @@ Public MustInherit Class _ItensSolicitacaoAprovacaoPlanejamento
 					If Me._clause.JoinConditions.ContainsKey(ColumnNames.NumSap_isap) Then
 						Return Me._clause.JoinConditions(ColumnNames.NumSap_isap)
 					Else
-						Dim where As JoinCondition = new JoinCondition(ColumnNames.NumSap_isap, Parameters.NumSap_isap, "", WhereParameter.Operand._Equal, False, Nothing, "ItensSolicitacaoAprovacaoPlanejamento")
+						Dim where As JoinCondition = new JoinCondition(ColumnNames.NumSap_isap, Parameters.NumSap_isap, "", WhereParameter.Operand.Equal, False, Nothing, "ItensSolicitacaoAprovacaoPlanejamento")
 						Me._clause.AddJoinCondition(where)
 						Return where
 					End If
@@ -2801,7 +2801,7 @@ Public MustInherit Class _ItensSolicitacaoAprovacaoPlanejamento
 					If Me._clause.JoinConditions.ContainsKey(ColumnNames.Observacao_isap) Then
 						Return Me._clause.JoinConditions(ColumnNames.Observacao_isap)
 					Else
-						Dim where As JoinCondition = new JoinCondition(ColumnNames.Observacao_isap, Parameters.Observacao_isap, "", WhereParameter.Operand._Equal, False, Nothing, "ItensSolicitacaoAprovacaoPlanejamento")
+						Dim where As JoinCondition = new JoinCondition(ColumnNames.Observacao_isap, Parameters.Observacao_isap, "", WhereParameter.Operand.Equal, False, Nothing, "ItensSolicitacaoAprovacaoPlanejamento")
 						Me._clause.AddJoinCondition(where)
 						Return where
 					End If
@@ -2813,7 +2813,7 @@ Public MustInherit Class _ItensSolicitacaoAprovacaoPlanejamento
 					If Me._clause.JoinConditions.ContainsKey(ColumnNames.TotalPlanejado_isap) Then
 						Return Me._clause.JoinConditions(ColumnNames.TotalPlanejado_isap)
 					Else
-						Dim where As JoinCondition = new JoinCondition(ColumnNames.TotalPlanejado_isap, Parameters.TotalPlanejado_isap, "", WhereParameter.Operand._Equal, False, Nothing, "ItensSolicitacaoAprovacaoPlanejamento")
+						Dim where As JoinCondition = new JoinCondition(ColumnNames.TotalPlanejado_isap, Parameters.TotalPlanejado_isap, "", WhereParameter.Operand.Equal, False, Nothing, "ItensSolicitacaoAprovacaoPlanejamento")
 						Me._clause.AddJoinCondition(where)
 						Return where
 					End If
@@ -2825,7 +2825,7 @@ Public MustInherit Class _ItensSolicitacaoAprovacaoPlanejamento
 					If Me._clause.JoinConditions.ContainsKey(ColumnNames.SaldoPlanejado_isap) Then
 						Return Me._clause.JoinConditions(ColumnNames.SaldoPlanejado_isap)
 					Else
-						Dim where As JoinCondition = new JoinCondition(ColumnNames.SaldoPlanejado_isap, Parameters.SaldoPlanejado_isap, "", WhereParameter.Operand._Equal, False, Nothing, "ItensSolicitacaoAprovacaoPlanejamento")
+						Dim where As JoinCondition = new JoinCondition(ColumnNames.SaldoPlanejado_isap, Parameters.SaldoPlanejado_isap, "", WhereParameter.Operand.Equal, False, Nothing, "ItensSolicitacaoAprovacaoPlanejamento")
 						Me._clause.AddJoinCondition(where)
 						Return where
 					End If
@@ -2837,7 +2837,7 @@ Public MustInherit Class _ItensSolicitacaoAprovacaoPlanejamento
 					If Me._clause.JoinConditions.ContainsKey(ColumnNames.ValorSolicitado_isap) Then
 						Return Me._clause.JoinConditions(ColumnNames.ValorSolicitado_isap)
 					Else
-						Dim where As JoinCondition = new JoinCondition(ColumnNames.ValorSolicitado_isap, Parameters.ValorSolicitado_isap, "", WhereParameter.Operand._Equal, False, Nothing, "ItensSolicitacaoAprovacaoPlanejamento")
+						Dim where As JoinCondition = new JoinCondition(ColumnNames.ValorSolicitado_isap, Parameters.ValorSolicitado_isap, "", WhereParameter.Operand.Equal, False, Nothing, "ItensSolicitacaoAprovacaoPlanejamento")
 						Me._clause.AddJoinCondition(where)
 						Return where
 					End If
@@ -2849,7 +2849,7 @@ Public MustInherit Class _ItensSolicitacaoAprovacaoPlanejamento
 					If Me._clause.JoinConditions.ContainsKey(ColumnNames.ValorAprovado_isap) Then
 						Return Me._clause.JoinConditions(ColumnNames.ValorAprovado_isap)
 					Else
-						Dim where As JoinCondition = new JoinCondition(ColumnNames.ValorAprovado_isap, Parameters.ValorAprovado_isap, "", WhereParameter.Operand._Equal, False, Nothing, "ItensSolicitacaoAprovacaoPlanejamento")
+						Dim where As JoinCondition = new JoinCondition(ColumnNames.ValorAprovado_isap, Parameters.ValorAprovado_isap, "", WhereParameter.Operand.Equal, False, Nothing, "ItensSolicitacaoAprovacaoPlanejamento")
 						Me._clause.AddJoinCondition(where)
 						Return where
 					End If
@@ -2861,7 +2861,7 @@ Public MustInherit Class _ItensSolicitacaoAprovacaoPlanejamento
 					If Me._clause.JoinConditions.ContainsKey(ColumnNames.QdadeAnterior_isap) Then
 						Return Me._clause.JoinConditions(ColumnNames.QdadeAnterior_isap)
 					Else
-						Dim where As JoinCondition = new JoinCondition(ColumnNames.QdadeAnterior_isap, Parameters.QdadeAnterior_isap, "", WhereParameter.Operand._Equal, False, Nothing, "ItensSolicitacaoAprovacaoPlanejamento")
+						Dim where As JoinCondition = new JoinCondition(ColumnNames.QdadeAnterior_isap, Parameters.QdadeAnterior_isap, "", WhereParameter.Operand.Equal, False, Nothing, "ItensSolicitacaoAprovacaoPlanejamento")
 						Me._clause.AddJoinCondition(where)
 						Return where
 					End If
@@ -2873,7 +2873,7 @@ Public MustInherit Class _ItensSolicitacaoAprovacaoPlanejamento
 					If Me._clause.JoinConditions.ContainsKey(ColumnNames.QdadeSolicitada_isap) Then
 						Return Me._clause.JoinConditions(ColumnNames.QdadeSolicitada_isap)
 					Else
-						Dim where As JoinCondition = new JoinCondition(ColumnNames.QdadeSolicitada_isap, Parameters.QdadeSolicitada_isap, "", WhereParameter.Operand._Equal, False, Nothing, "ItensSolicitacaoAprovacaoPlanejamento")
+						Dim where As JoinCondition = new JoinCondition(ColumnNames.QdadeSolicitada_isap, Parameters.QdadeSolicitada_isap, "", WhereParameter.Operand.Equal, False, Nothing, "ItensSolicitacaoAprovacaoPlanejamento")
 						Me._clause.AddJoinCondition(where)
 						Return where
 					End If
@@ -2885,7 +2885,7 @@ Public MustInherit Class _ItensSolicitacaoAprovacaoPlanejamento
 					If Me._clause.JoinConditions.ContainsKey(ColumnNames.QdadeAprovada_isap) Then
 						Return Me._clause.JoinConditions(ColumnNames.QdadeAprovada_isap)
 					Else
-						Dim where As JoinCondition = new JoinCondition(ColumnNames.QdadeAprovada_isap, Parameters.QdadeAprovada_isap, "", WhereParameter.Operand._Equal, False, Nothing, "ItensSolicitacaoAprovacaoPlanejamento")
+						Dim where As JoinCondition = new JoinCondition(ColumnNames.QdadeAprovada_isap, Parameters.QdadeAprovada_isap, "", WhereParameter.Operand.Equal, False, Nothing, "ItensSolicitacaoAprovacaoPlanejamento")
 						Me._clause.AddJoinCondition(where)
 						Return where
 					End If
@@ -2897,7 +2897,7 @@ Public MustInherit Class _ItensSolicitacaoAprovacaoPlanejamento
 					If Me._clause.JoinConditions.ContainsKey(ColumnNames.CoefAnterior_isap) Then
 						Return Me._clause.JoinConditions(ColumnNames.CoefAnterior_isap)
 					Else
-						Dim where As JoinCondition = new JoinCondition(ColumnNames.CoefAnterior_isap, Parameters.CoefAnterior_isap, "", WhereParameter.Operand._Equal, False, Nothing, "ItensSolicitacaoAprovacaoPlanejamento")
+						Dim where As JoinCondition = new JoinCondition(ColumnNames.CoefAnterior_isap, Parameters.CoefAnterior_isap, "", WhereParameter.Operand.Equal, False, Nothing, "ItensSolicitacaoAprovacaoPlanejamento")
 						Me._clause.AddJoinCondition(where)
 						Return where
 					End If
@@ -2909,7 +2909,7 @@ Public MustInherit Class _ItensSolicitacaoAprovacaoPlanejamento
 					If Me._clause.JoinConditions.ContainsKey(ColumnNames.CoefSolicitado_isap) Then
 						Return Me._clause.JoinConditions(ColumnNames.CoefSolicitado_isap)
 					Else
-						Dim where As JoinCondition = new JoinCondition(ColumnNames.CoefSolicitado_isap, Parameters.CoefSolicitado_isap, "", WhereParameter.Operand._Equal, False, Nothing, "ItensSolicitacaoAprovacaoPlanejamento")
+						Dim where As JoinCondition = new JoinCondition(ColumnNames.CoefSolicitado_isap, Parameters.CoefSolicitado_isap, "", WhereParameter.Operand.Equal, False, Nothing, "ItensSolicitacaoAprovacaoPlanejamento")
 						Me._clause.AddJoinCondition(where)
 						Return where
 					End If
@@ -2921,7 +2921,7 @@ Public MustInherit Class _ItensSolicitacaoAprovacaoPlanejamento
 					If Me._clause.JoinConditions.ContainsKey(ColumnNames.CoefAprovado_isap) Then
 						Return Me._clause.JoinConditions(ColumnNames.CoefAprovado_isap)
 					Else
-						Dim where As JoinCondition = new JoinCondition(ColumnNames.CoefAprovado_isap, Parameters.CoefAprovado_isap, "", WhereParameter.Operand._Equal, False, Nothing, "ItensSolicitacaoAprovacaoPlanejamento")
+						Dim where As JoinCondition = new JoinCondition(ColumnNames.CoefAprovado_isap, Parameters.CoefAprovado_isap, "", WhereParameter.Operand.Equal, False, Nothing, "ItensSolicitacaoAprovacaoPlanejamento")
 						Me._clause.AddJoinCondition(where)
 						Return where
 					End If
@@ -2933,7 +2933,7 @@ Public MustInherit Class _ItensSolicitacaoAprovacaoPlanejamento
 					If Me._clause.JoinConditions.ContainsKey(ColumnNames.PrecoAnterior_isap) Then
 						Return Me._clause.JoinConditions(ColumnNames.PrecoAnterior_isap)
 					Else
-						Dim where As JoinCondition = new JoinCondition(ColumnNames.PrecoAnterior_isap, Parameters.PrecoAnterior_isap, "", WhereParameter.Operand._Equal, False, Nothing, "ItensSolicitacaoAprovacaoPlanejamento")
+						Dim where As JoinCondition = new JoinCondition(ColumnNames.PrecoAnterior_isap, Parameters.PrecoAnterior_isap, "", WhereParameter.Operand.Equal, False, Nothing, "ItensSolicitacaoAprovacaoPlanejamento")
 						Me._clause.AddJoinCondition(where)
 						Return where
 					End If
@@ -2945,7 +2945,7 @@ Public MustInherit Class _ItensSolicitacaoAprovacaoPlanejamento
 					If Me._clause.JoinConditions.ContainsKey(ColumnNames.PrecoSolicitado_isap) Then
 						Return Me._clause.JoinConditions(ColumnNames.PrecoSolicitado_isap)
 					Else
-						Dim where As JoinCondition = new JoinCondition(ColumnNames.PrecoSolicitado_isap, Parameters.PrecoSolicitado_isap, "", WhereParameter.Operand._Equal, False, Nothing, "ItensSolicitacaoAprovacaoPlanejamento")
+						Dim where As JoinCondition = new JoinCondition(ColumnNames.PrecoSolicitado_isap, Parameters.PrecoSolicitado_isap, "", WhereParameter.Operand.Equal, False, Nothing, "ItensSolicitacaoAprovacaoPlanejamento")
 						Me._clause.AddJoinCondition(where)
 						Return where
 					End If
@@ -2957,7 +2957,7 @@ Public MustInherit Class _ItensSolicitacaoAprovacaoPlanejamento
 					If Me._clause.JoinConditions.ContainsKey(ColumnNames.PrecoAprovado_isap) Then
 						Return Me._clause.JoinConditions(ColumnNames.PrecoAprovado_isap)
 					Else
-						Dim where As JoinCondition = new JoinCondition(ColumnNames.PrecoAprovado_isap, Parameters.PrecoAprovado_isap, "", WhereParameter.Operand._Equal, False, Nothing, "ItensSolicitacaoAprovacaoPlanejamento")
+						Dim where As JoinCondition = new JoinCondition(ColumnNames.PrecoAprovado_isap, Parameters.PrecoAprovado_isap, "", WhereParameter.Operand.Equal, False, Nothing, "ItensSolicitacaoAprovacaoPlanejamento")
 						Me._clause.AddJoinCondition(where)
 						Return where
 					End If
@@ -2969,7 +2969,7 @@ Public MustInherit Class _ItensSolicitacaoAprovacaoPlanejamento
 					If Me._clause.JoinConditions.ContainsKey(ColumnNames.ReajusteSolicitacao_isap) Then
 						Return Me._clause.JoinConditions(ColumnNames.ReajusteSolicitacao_isap)
 					Else
-						Dim where As JoinCondition = new JoinCondition(ColumnNames.ReajusteSolicitacao_isap, Parameters.ReajusteSolicitacao_isap, "", WhereParameter.Operand._Equal, False, Nothing, "ItensSolicitacaoAprovacaoPlanejamento")
+						Dim where As JoinCondition = new JoinCondition(ColumnNames.ReajusteSolicitacao_isap, Parameters.ReajusteSolicitacao_isap, "", WhereParameter.Operand.Equal, False, Nothing, "ItensSolicitacaoAprovacaoPlanejamento")
 						Me._clause.AddJoinCondition(where)
 						Return where
 					End If
@@ -2981,7 +2981,7 @@ Public MustInherit Class _ItensSolicitacaoAprovacaoPlanejamento
 					If Me._clause.JoinConditions.ContainsKey(ColumnNames.Anexo_isap) Then
 						Return Me._clause.JoinConditions(ColumnNames.Anexo_isap)
 					Else
-						Dim where As JoinCondition = new JoinCondition(ColumnNames.Anexo_isap, Parameters.Anexo_isap, "", WhereParameter.Operand._Equal, False, Nothing, "ItensSolicitacaoAprovacaoPlanejamento")
+						Dim where As JoinCondition = new JoinCondition(ColumnNames.Anexo_isap, Parameters.Anexo_isap, "", WhereParameter.Operand.Equal, False, Nothing, "ItensSolicitacaoAprovacaoPlanejamento")
 						Me._clause.AddJoinCondition(where)
 						Return where
 					End If
@@ -2993,7 +2993,7 @@ Public MustInherit Class _ItensSolicitacaoAprovacaoPlanejamento
 					If Me._clause.JoinConditions.ContainsKey(ColumnNames.SelecaoAprovacao_isap) Then
 						Return Me._clause.JoinConditions(ColumnNames.SelecaoAprovacao_isap)
 					Else
-						Dim where As JoinCondition = new JoinCondition(ColumnNames.SelecaoAprovacao_isap, Parameters.SelecaoAprovacao_isap, "", WhereParameter.Operand._Equal, False, Nothing, "ItensSolicitacaoAprovacaoPlanejamento")
+						Dim where As JoinCondition = new JoinCondition(ColumnNames.SelecaoAprovacao_isap, Parameters.SelecaoAprovacao_isap, "", WhereParameter.Operand.Equal, False, Nothing, "ItensSolicitacaoAprovacaoPlanejamento")
 						Me._clause.AddJoinCondition(where)
 						Return where
 					End If

@@ -513,7 +513,7 @@ Partial Public MustInherit Class _JustificativaAprovacao
 
             Public ReadOnly Property Num_JusAp() As WhereParameter
                 Get
-                    Dim where As WhereParameter = New WhereParameter(ColumnNames.Num_JusAp, Parameters.Num_JusAp, WhereParameter.Operand.EQ)
+                    Dim where As WhereParameter = New WhereParameter(ColumnNames.Num_JusAp, Parameters.Num_JusAp, WhereParameter.Operand.Equal)
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
                     Return where
                 End Get
@@ -521,7 +521,7 @@ Partial Public MustInherit Class _JustificativaAprovacao
 
             Public ReadOnly Property NumJustificativaPadrao_JusAp() As WhereParameter
                 Get
-                    Dim where As WhereParameter = New WhereParameter(ColumnNames.NumJustificativaPadrao_JusAp, Parameters.NumJustificativaPadrao_JusAp, WhereParameter.Operand.EQ)
+                    Dim where As WhereParameter = New WhereParameter(ColumnNames.NumJustificativaPadrao_JusAp, Parameters.NumJustificativaPadrao_JusAp, WhereParameter.Operand.Equal)
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
                     Return where
                 End Get
@@ -529,7 +529,7 @@ Partial Public MustInherit Class _JustificativaAprovacao
 
             Public ReadOnly Property UsuarioCad_JusAp() As WhereParameter
                 Get
-                    Dim where As WhereParameter = New WhereParameter(ColumnNames.UsuarioCad_JusAp, Parameters.UsuarioCad_JusAp, WhereParameter.Operand.EQ)
+                    Dim where As WhereParameter = New WhereParameter(ColumnNames.UsuarioCad_JusAp, Parameters.UsuarioCad_JusAp, WhereParameter.Operand.Equal)
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
                     Return where
                 End Get
@@ -537,7 +537,7 @@ Partial Public MustInherit Class _JustificativaAprovacao
 
             Public ReadOnly Property Justificativa_JusAP() As WhereParameter
                 Get
-                    Dim where As WhereParameter = New WhereParameter(ColumnNames.Justificativa_JusAP, Parameters.Justificativa_JusAP, WhereParameter.Operand.EQ)
+                    Dim where As WhereParameter = New WhereParameter(ColumnNames.Justificativa_JusAP, Parameters.Justificativa_JusAP, WhereParameter.Operand.Equal)
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
                     Return where
                 End Get
@@ -545,7 +545,7 @@ Partial Public MustInherit Class _JustificativaAprovacao
 
             Public ReadOnly Property DataCad_JustAp() As WhereParameter
                 Get
-                    Dim where As WhereParameter = New WhereParameter(ColumnNames.DataCad_JustAp, Parameters.DataCad_JustAp, WhereParameter.Operand.EQ)
+                    Dim where As WhereParameter = New WhereParameter(ColumnNames.DataCad_JustAp, Parameters.DataCad_JustAp, WhereParameter.Operand.Equal)
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
                     Return where
                 End Get
@@ -553,7 +553,7 @@ Partial Public MustInherit Class _JustificativaAprovacao
 
             Public ReadOnly Property TipoJus_JusAP() As WhereParameter
                 Get
-                    Dim where As WhereParameter = New WhereParameter(ColumnNames.TipoJus_JusAP, Parameters.TipoJus_JusAP, WhereParameter.Operand.EQ)
+                    Dim where As WhereParameter = New WhereParameter(ColumnNames.TipoJus_JusAP, Parameters.TipoJus_JusAP, WhereParameter.Operand.Equal)
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
                     Return where
                 End Get
@@ -1070,7 +1070,7 @@ Partial Public MustInherit Class _JustificativaAprovacao
             If _joinparameter.JoinConditions.ContainsKey(ColumnName) Then
                 NewCondition = _joinparameter.JoinConditions.Item(ColumnName)
             Else
-                NewCondition =  New JoinCondition(ColumnName, ColumnParameter, "", Talledex.UAU.DAL.WhereParameter.Operand.EQ, False, Nothing, Nothing)
+                NewCondition =  New JoinCondition(ColumnName, ColumnParameter, "", Talledex.UAU.DAL.WhereParameter.Operand.Equal, False, Nothing, Nothing)
                 _joinparameter.AddJoinCondition(NewCondition)
             End If    
 
@@ -1153,7 +1153,7 @@ Partial Public MustInherit Class _JustificativaAprovacao
                     If (_clause.JoinConditions.ContainsKey("Num_JusAp")) Then
                         where = _clause.JoinConditions.Item("Num_JusAp")
                     Else
-                        where = New JoinCondition("Num_JusAp", Parameters.Num_JusAp, "", WhereParameter.Operand.EQ, False, Nothing, "JustificativaAprovacao")
+                        where = New JoinCondition("Num_JusAp", Parameters.Num_JusAp, "", WhereParameter.Operand.Equal, False, Nothing, "JustificativaAprovacao")
                         _clause.AddJoinCondition(where)
                     End If
                     Return where
@@ -1166,7 +1166,7 @@ Partial Public MustInherit Class _JustificativaAprovacao
                     If (_clause.JoinConditions.ContainsKey("NumJustificativaPadrao_JusAp")) Then
                         where = _clause.JoinConditions.Item("NumJustificativaPadrao_JusAp")
                     Else
-                        where = New JoinCondition("NumJustificativaPadrao_JusAp", Parameters.NumJustificativaPadrao_JusAp, "", WhereParameter.Operand.EQ, False, Nothing, "JustificativaAprovacao")
+                        where = New JoinCondition("NumJustificativaPadrao_JusAp", Parameters.NumJustificativaPadrao_JusAp, "", WhereParameter.Operand.Equal, False, Nothing, "JustificativaAprovacao")
                         _clause.AddJoinCondition(where)
                     End If
                     Return where
@@ -1179,7 +1179,7 @@ Partial Public MustInherit Class _JustificativaAprovacao
                     If (_clause.JoinConditions.ContainsKey("UsuarioCad_JusAp")) Then
                         where = _clause.JoinConditions.Item("UsuarioCad_JusAp")
                     Else
-                        where = New JoinCondition("UsuarioCad_JusAp", Parameters.UsuarioCad_JusAp, "", WhereParameter.Operand.EQ, False, Nothing, "JustificativaAprovacao")
+                        where = New JoinCondition("UsuarioCad_JusAp", Parameters.UsuarioCad_JusAp, "", WhereParameter.Operand.Equal, False, Nothing, "JustificativaAprovacao")
                         _clause.AddJoinCondition(where)
                     End If
                     Return where
@@ -1192,7 +1192,7 @@ Partial Public MustInherit Class _JustificativaAprovacao
                     If (_clause.JoinConditions.ContainsKey("Justificativa_JusAP")) Then
                         where = _clause.JoinConditions.Item("Justificativa_JusAP")
                     Else
-                        where = New JoinCondition("Justificativa_JusAP", Parameters.Justificativa_JusAP, "", WhereParameter.Operand.EQ, False, Nothing, "JustificativaAprovacao")
+                        where = New JoinCondition("Justificativa_JusAP", Parameters.Justificativa_JusAP, "", WhereParameter.Operand.Equal, False, Nothing, "JustificativaAprovacao")
                         _clause.AddJoinCondition(where)
                     End If
                     Return where
@@ -1205,7 +1205,7 @@ Partial Public MustInherit Class _JustificativaAprovacao
                     If (_clause.JoinConditions.ContainsKey("DataCad_JustAp")) Then
                         where = _clause.JoinConditions.Item("DataCad_JustAp")
                     Else
-                        where = New JoinCondition("DataCad_JustAp", Parameters.DataCad_JustAp, "", WhereParameter.Operand.EQ, False, Nothing, "JustificativaAprovacao")
+                        where = New JoinCondition("DataCad_JustAp", Parameters.DataCad_JustAp, "", WhereParameter.Operand.Equal, False, Nothing, "JustificativaAprovacao")
                         _clause.AddJoinCondition(where)
                     End If
                     Return where
@@ -1218,7 +1218,7 @@ Partial Public MustInherit Class _JustificativaAprovacao
                     If (_clause.JoinConditions.ContainsKey("TipoJus_JusAP")) Then
                         where = _clause.JoinConditions.Item("TipoJus_JusAP")
                     Else
-                        where = New JoinCondition("TipoJus_JusAP", Parameters.TipoJus_JusAP, "", WhereParameter.Operand.EQ, False, Nothing, "JustificativaAprovacao")
+                        where = New JoinCondition("TipoJus_JusAP", Parameters.TipoJus_JusAP, "", WhereParameter.Operand.Equal, False, Nothing, "JustificativaAprovacao")
                         _clause.AddJoinCondition(where)
                     End If
                     Return where

@@ -821,7 +821,6 @@ Public MustInherit Class _LegislacaoTerreno
     ''' This is the COM-visible counterpart of ColumnNames. It uses instance properties because a
     ''' COM class interface carries properties and methods, not constants.
     ''' </summary>
-    <ClassInterface(ClassInterfaceType.None)>
     <ComClass()>
     Public Class LegislacaoTerrenoColumnNames
 

@@ -632,7 +632,6 @@ Public MustInherit Class _ListaPrecoReferenciaInfoObrigatorias
     ''' COM-visible copy of the ColumnNames constants. Each property returns the matching
     ''' constant, so the two lists must keep the same members.
     ''' </summary>
-    <System.Runtime.InteropServices.ClassInterface(System.Runtime.InteropServices.ClassInterfaceType.None)> _
     <ComClass()> _
     Public Class ListaPrecoReferenciaInfoObrigatoriasColumnNames
         Public ReadOnly Property NumLista_lprio As String

@@ -1281,7 +1281,6 @@ Public MustInherit Class _LogSql
     ''' <summary>
     ''' Contém os nomes de colunas da tabela LogSql.
     ''' </summary>
-    <System.Runtime.InteropServices.ClassInterface(Runtime.InteropServices.ClassInterfaceType.None)> _
     <Microsoft.VisualBasic.ComClass()> _
     Public Class LogSqlColumnNames
 

@@ -1066,7 +1066,6 @@ Dim info As New LogradouroInfo()
        ''' <summary>
        ''' A COM-exposed copy of the ColumnNames constants. The two lists must stay in step.
        ''' </summary>
-       <ClassInterface(ClassInterfaceType.None)> 
        <ComClass()>
    Public Class LogradouroColumnNames
 

@@ -85,7 +85,6 @@ Public MustInherit Class _ManifestoEletronicoDocVinculados
 	End Function
 
 	<Microsoft.VisualBasic.ComClass()> _
- <System.Runtime.InteropServices.ClassInterface(System.Runtime.InteropServices.ClassInterfaceType.None)> _
  Public Class ManifestoEletronicoDocVinculadosColumnNames
 
 		Public ReadOnly Property Num_medv() As String

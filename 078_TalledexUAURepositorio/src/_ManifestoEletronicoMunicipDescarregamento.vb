@@ -540,7 +540,6 @@ Public MustInherit Class _ManifestoEletronicoMunicipDescarregamento
     ''' COM-visible copy of the ColumnNames constants, for callers that cannot read shared
     ''' constants.
     ''' </summary>
-    <ClassInterface(ClassInterfaceType.None)> _
     <ComClass()> _
     Public Class ManifestoEletronicoMunicipDescarregamentoColumnNames
 

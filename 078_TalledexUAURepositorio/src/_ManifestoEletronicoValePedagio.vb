@@ -605,7 +605,6 @@ Public MustInherit Class _ManifestoEletronicoValePedagio
     ''' <summary>
     ''' COM-visible copy of ColumnNames, handed out by ColumnNamesCOM.
     ''' </summary>
-    <ClassInterface(ClassInterfaceType.None)> _
     <ComClass()> _
     Public Class ManifestoEletronicoValePedagioColumnNames
 

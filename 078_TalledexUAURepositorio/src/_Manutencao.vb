@@ -762,7 +762,7 @@ Partial Public MustInherit Class _Manutencao
                     ' The default operand is EqualTo. The condition is registered before it is
                     ' returned, so it takes part in the query even if the caller sets nothing
                     ' on it.
-                    Dim where As WhereParameter = New WhereParameter(ColumnNames.Num_Mnt, Parameters.Num_Mnt, WhereParameter.Operand.EqualTo)
+                    Dim where As WhereParameter = New WhereParameter(ColumnNames.Num_Mnt, Parameters.Num_Mnt, WhereParameter.Operand.Equal)
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
                     Return where
                 End Get
@@ -770,7 +770,7 @@ Partial Public MustInherit Class _Manutencao
 
             Public ReadOnly Property NumPat_Mnt() As WhereParameter
                 Get
-                    Dim where As WhereParameter = New WhereParameter(ColumnNames.NumPat_Mnt, Parameters.NumPat_Mnt, WhereParameter.Operand.EqualTo)
+                    Dim where As WhereParameter = New WhereParameter(ColumnNames.NumPat_Mnt, Parameters.NumPat_Mnt, WhereParameter.Operand.Equal)
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
                     Return where
                 End Get
@@ -778,7 +778,7 @@ Partial Public MustInherit Class _Manutencao
 
             Public ReadOnly Property Empresa_Mnt() As WhereParameter
                 Get
-                    Dim where As WhereParameter = New WhereParameter(ColumnNames.Empresa_Mnt, Parameters.Empresa_Mnt, WhereParameter.Operand.EqualTo)
+                    Dim where As WhereParameter = New WhereParameter(ColumnNames.Empresa_Mnt, Parameters.Empresa_Mnt, WhereParameter.Operand.Equal)
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
                     Return where
                 End Get
@@ -786,7 +786,7 @@ Partial Public MustInherit Class _Manutencao
 
             Public ReadOnly Property Obra_Mnt() As WhereParameter
                 Get
-                    Dim where As WhereParameter = New WhereParameter(ColumnNames.Obra_Mnt, Parameters.Obra_Mnt, WhereParameter.Operand.EqualTo)
+                    Dim where As WhereParameter = New WhereParameter(ColumnNames.Obra_Mnt, Parameters.Obra_Mnt, WhereParameter.Operand.Equal)
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
                     Return where
                 End Get
@@ -794,7 +794,7 @@ Partial Public MustInherit Class _Manutencao
 
             Public ReadOnly Property CodLoc_Mnt() As WhereParameter
                 Get
-                    Dim where As WhereParameter = New WhereParameter(ColumnNames.CodLoc_Mnt, Parameters.CodLoc_Mnt, WhereParameter.Operand.EqualTo)
+                    Dim where As WhereParameter = New WhereParameter(ColumnNames.CodLoc_Mnt, Parameters.CodLoc_Mnt, WhereParameter.Operand.Equal)
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
                     Return where
                 End Get
@@ -802,7 +802,7 @@ Partial Public MustInherit Class _Manutencao
 
             Public ReadOnly Property UsrAprov_Mnt() As WhereParameter
                 Get
-                    Dim where As WhereParameter = New WhereParameter(ColumnNames.UsrAprov_Mnt, Parameters.UsrAprov_Mnt, WhereParameter.Operand.EqualTo)
+                    Dim where As WhereParameter = New WhereParameter(ColumnNames.UsrAprov_Mnt, Parameters.UsrAprov_Mnt, WhereParameter.Operand.Equal)
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
                     Return where
                 End Get
@@ -810,7 +810,7 @@ Partial Public MustInherit Class _Manutencao
 
             Public ReadOnly Property DataAprov_mnt() As WhereParameter
                 Get
-                    Dim where As WhereParameter = New WhereParameter(ColumnNames.DataAprov_mnt, Parameters.DataAprov_mnt, WhereParameter.Operand.EqualTo)
+                    Dim where As WhereParameter = New WhereParameter(ColumnNames.DataAprov_mnt, Parameters.DataAprov_mnt, WhereParameter.Operand.Equal)
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
                     Return where
                 End Get
@@ -818,7 +818,7 @@ Partial Public MustInherit Class _Manutencao
 
             Public ReadOnly Property UsrReceb_Mnt() As WhereParameter
                 Get
-                    Dim where As WhereParameter = New WhereParameter(ColumnNames.UsrReceb_Mnt, Parameters.UsrReceb_Mnt, WhereParameter.Operand.EqualTo)
+                    Dim where As WhereParameter = New WhereParameter(ColumnNames.UsrReceb_Mnt, Parameters.UsrReceb_Mnt, WhereParameter.Operand.Equal)
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
                     Return where
                 End Get
@@ -826,7 +826,7 @@ Partial Public MustInherit Class _Manutencao
 
             Public ReadOnly Property DataReceb_Mnt() As WhereParameter
                 Get
-                    Dim where As WhereParameter = New WhereParameter(ColumnNames.DataReceb_Mnt, Parameters.DataReceb_Mnt, WhereParameter.Operand.EqualTo)
+                    Dim where As WhereParameter = New WhereParameter(ColumnNames.DataReceb_Mnt, Parameters.DataReceb_Mnt, WhereParameter.Operand.Equal)
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
                     Return where
                 End Get
@@ -834,7 +834,7 @@ Partial Public MustInherit Class _Manutencao
 
             Public ReadOnly Property ObsReceb_Mnt() As WhereParameter
                 Get
-                    Dim where As WhereParameter = New WhereParameter(ColumnNames.ObsReceb_Mnt, Parameters.ObsReceb_Mnt, WhereParameter.Operand.EqualTo)
+                    Dim where As WhereParameter = New WhereParameter(ColumnNames.ObsReceb_Mnt, Parameters.ObsReceb_Mnt, WhereParameter.Operand.Equal)
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
                     Return where
                 End Get
@@ -842,7 +842,7 @@ Partial Public MustInherit Class _Manutencao
 
             Public ReadOnly Property UsrCad_Mnt() As WhereParameter
                 Get
-                    Dim where As WhereParameter = New WhereParameter(ColumnNames.UsrCad_Mnt, Parameters.UsrCad_Mnt, WhereParameter.Operand.EqualTo)
+                    Dim where As WhereParameter = New WhereParameter(ColumnNames.UsrCad_Mnt, Parameters.UsrCad_Mnt, WhereParameter.Operand.Equal)
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
                     Return where
                 End Get
@@ -850,7 +850,7 @@ Partial Public MustInherit Class _Manutencao
 
             Public ReadOnly Property DataCad_Mnt() As WhereParameter
                 Get
-                    Dim where As WhereParameter = New WhereParameter(ColumnNames.DataCad_Mnt, Parameters.DataCad_Mnt, WhereParameter.Operand.EqualTo)
+                    Dim where As WhereParameter = New WhereParameter(ColumnNames.DataCad_Mnt, Parameters.DataCad_Mnt, WhereParameter.Operand.Equal)
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
                     Return where
                 End Get
@@ -858,7 +858,7 @@ Partial Public MustInherit Class _Manutencao
 
             Public ReadOnly Property Status_Mnt() As WhereParameter
                 Get
-                    Dim where As WhereParameter = New WhereParameter(ColumnNames.Status_Mnt, Parameters.Status_Mnt, WhereParameter.Operand.EqualTo)
+                    Dim where As WhereParameter = New WhereParameter(ColumnNames.Status_Mnt, Parameters.Status_Mnt, WhereParameter.Operand.Equal)
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
                     Return where
                 End Get
@@ -866,7 +866,7 @@ Partial Public MustInherit Class _Manutencao
 
             Public ReadOnly Property Obs_Mnt() As WhereParameter
                 Get
-                    Dim where As WhereParameter = New WhereParameter(ColumnNames.Obs_Mnt, Parameters.Obs_Mnt, WhereParameter.Operand.EqualTo)
+                    Dim where As WhereParameter = New WhereParameter(ColumnNames.Obs_Mnt, Parameters.Obs_Mnt, WhereParameter.Operand.Equal)
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
                     Return where
                 End Get
@@ -874,7 +874,7 @@ Partial Public MustInherit Class _Manutencao
 
             Public ReadOnly Property Tipo_mnt() As WhereParameter
                 Get
-                    Dim where As WhereParameter = New WhereParameter(ColumnNames.Tipo_mnt, Parameters.Tipo_mnt, WhereParameter.Operand.EqualTo)
+                    Dim where As WhereParameter = New WhereParameter(ColumnNames.Tipo_mnt, Parameters.Tipo_mnt, WhereParameter.Operand.Equal)
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
                     Return where
                 End Get
@@ -1485,7 +1485,7 @@ Partial Public MustInherit Class _Manutencao
                     Else 
                         ' Conditions created here carry "Manutencao" as their table name and
                         ' EqualTo as their operand.
-                        where = New JoinCondition(ColumnNames.Num_Mnt, Parameters.Num_Mnt, "", WhereParameter.Operand.EqualTo, False, Nothing, "Manutencao")
+                        where = New JoinCondition(ColumnNames.Num_Mnt, Parameters.Num_Mnt, "", WhereParameter.Operand.Equal, False, Nothing, "Manutencao")
                         Me._clause.AddJoinCondition(where)                        
                     End If
 
@@ -1500,7 +1500,7 @@ Partial Public MustInherit Class _Manutencao
                     If Me._clause.JoinConditions.ContainsKey(ColumnNames.NumPat_Mnt) = True Then
                         where = Me._clause.JoinConditions.Item(ColumnNames.NumPat_Mnt)
                     Else 
-                        where = New JoinCondition(ColumnNames.NumPat_Mnt, Parameters.NumPat_Mnt, "", WhereParameter.Operand.EqualTo, False, Nothing, "Manutencao")
+                        where = New JoinCondition(ColumnNames.NumPat_Mnt, Parameters.NumPat_Mnt, "", WhereParameter.Operand.Equal, False, Nothing, "Manutencao")
                         Me._clause.AddJoinCondition(where)                        
                     End If
 
@@ -1515,7 +1515,7 @@ Partial Public MustInherit Class _Manutencao
                     If Me._clause.JoinConditions.ContainsKey(ColumnNames.Empresa_Mnt) = True Then
                         where = Me._clause.JoinConditions.Item(ColumnNames.Empresa_Mnt)
                     Else 
-                        where = New JoinCondition(ColumnNames.Empresa_Mnt, Parameters.Empresa_Mnt, "", WhereParameter.Operand.EqualTo, False, Nothing, "Manutencao")
+                        where = New JoinCondition(ColumnNames.Empresa_Mnt, Parameters.Empresa_Mnt, "", WhereParameter.Operand.Equal, False, Nothing, "Manutencao")
                         Me._clause.AddJoinCondition(where)                        
                     End If
 
@@ -1530,7 +1530,7 @@ Partial Public MustInherit Class _Manutencao
                     If Me._clause.JoinConditions.ContainsKey(ColumnNames.Obra_Mnt) = True Then
                         where = Me._clause.JoinConditions.Item(ColumnNames.Obra_Mnt)
                     Else 
-                        where = New JoinCondition(ColumnNames.Obra_Mnt, Parameters.Obra_Mnt, "", WhereParameter.Operand.EqualTo, False, Nothing, "Manutencao")
+                        where = New JoinCondition(ColumnNames.Obra_Mnt, Parameters.Obra_Mnt, "", WhereParameter.Operand.Equal, False, Nothing, "Manutencao")
                         Me._clause.AddJoinCondition(where)                        
                     End If
 
@@ -1545,7 +1545,7 @@ Partial Public MustInherit Class _Manutencao
                     If Me._clause.JoinConditions.ContainsKey(ColumnNames.CodLoc_Mnt) = True Then
                         where = Me._clause.JoinConditions.Item(ColumnNames.CodLoc_Mnt)
                     Else 
-                        where = New JoinCondition(ColumnNames.CodLoc_Mnt, Parameters.CodLoc_Mnt, "", WhereParameter.Operand.EqualTo, False, Nothing, "Manutencao")
+                        where = New JoinCondition(ColumnNames.CodLoc_Mnt, Parameters.CodLoc_Mnt, "", WhereParameter.Operand.Equal, False, Nothing, "Manutencao")
                         Me._clause.AddJoinCondition(where)                        
                     End If
 
@@ -1560,7 +1560,7 @@ Partial Public MustInherit Class _Manutencao
                     If Me._clause.JoinConditions.ContainsKey(ColumnNames.UsrAprov_Mnt) = True Then
                         where = Me._clause.JoinConditions.Item(ColumnNames.UsrAprov_Mnt)
                     Else 
-                        where = New JoinCondition(ColumnNames.UsrAprov_Mnt, Parameters.UsrAprov_Mnt, "", WhereParameter.Operand.EqualTo, False, Nothing, "Manutencao")
+                        where = New JoinCondition(ColumnNames.UsrAprov_Mnt, Parameters.UsrAprov_Mnt, "", WhereParameter.Operand.Equal, False, Nothing, "Manutencao")
                         Me._clause.AddJoinCondition(where)                        
                     End If
 
@@ -1575,7 +1575,7 @@ Partial Public MustInherit Class _Manutencao
                     If Me._clause.JoinConditions.ContainsKey(ColumnNames.DataAprov_mnt) = True Then
                         where = Me._clause.JoinConditions.Item(ColumnNames.DataAprov_mnt)
                     Else 
-                        where = New JoinCondition(ColumnNames.DataAprov_mnt, Parameters.DataAprov_mnt, "", WhereParameter.Operand.EqualTo, False, Nothing, "Manutencao")
+                        where = New JoinCondition(ColumnNames.DataAprov_mnt, Parameters.DataAprov_mnt, "", WhereParameter.Operand.Equal, False, Nothing, "Manutencao")
                         Me._clause.AddJoinCondition(where)                        
                     End If
 
@@ -1590,7 +1590,7 @@ Partial Public MustInherit Class _Manutencao
                     If Me._clause.JoinConditions.ContainsKey(ColumnNames.UsrReceb_Mnt) = True Then
                         where = Me._clause.JoinConditions.Item(ColumnNames.UsrReceb_Mnt)
                     Else 
-                        where = New JoinCondition(ColumnNames.UsrReceb_Mnt, Parameters.UsrReceb_Mnt, "", WhereParameter.Operand.EqualTo, False, Nothing, "Manutencao")
+                        where = New JoinCondition(ColumnNames.UsrReceb_Mnt, Parameters.UsrReceb_Mnt, "", WhereParameter.Operand.Equal, False, Nothing, "Manutencao")
                         Me._clause.AddJoinCondition(where)                        
                     End If
 
@@ -1605,7 +1605,7 @@ Partial Public MustInherit Class _Manutencao
                     If Me._clause.JoinConditions.ContainsKey(ColumnNames.DataReceb_Mnt) = True Then
                         where = Me._clause.JoinConditions.Item(ColumnNames.DataReceb_Mnt)
                     Else 
-                        where = New JoinCondition(ColumnNames.DataReceb_Mnt, Parameters.DataReceb_Mnt, "", WhereParameter.Operand.EqualTo, False, Nothing, "Manutencao")
+                        where = New JoinCondition(ColumnNames.DataReceb_Mnt, Parameters.DataReceb_Mnt, "", WhereParameter.Operand.Equal, False, Nothing, "Manutencao")
                         Me._clause.AddJoinCondition(where)                        
                     End If
 
@@ -1620,7 +1620,7 @@ Partial Public MustInherit Class _Manutencao
                     If Me._clause.JoinConditions.ContainsKey(ColumnNames.ObsReceb_Mnt) = True Then
                         where = Me._clause.JoinConditions.Item(ColumnNames.ObsReceb_Mnt)
                     Else 
-                        where = New JoinCondition(ColumnNames.ObsReceb_Mnt, Parameters.ObsReceb_Mnt, "", WhereParameter.Operand.EqualTo, False, Nothing, "Manutencao")
+                        where = New JoinCondition(ColumnNames.ObsReceb_Mnt, Parameters.ObsReceb_Mnt, "", WhereParameter.Operand.Equal, False, Nothing, "Manutencao")
                         Me._clause.AddJoinCondition(where)                        
                     End If
 
@@ -1635,7 +1635,7 @@ Partial Public MustInherit Class _Manutencao
                     If Me._clause.JoinConditions.ContainsKey(ColumnNames.UsrCad_Mnt) = True Then
                         where = Me._clause.JoinConditions.Item(ColumnNames.UsrCad_Mnt)
                     Else 
-                        where = New JoinCondition(ColumnNames.UsrCad_Mnt, Parameters.UsrCad_Mnt, "", WhereParameter.Operand.EqualTo, False, Nothing, "Manutencao")
+                        where = New JoinCondition(ColumnNames.UsrCad_Mnt, Parameters.UsrCad_Mnt, "", WhereParameter.Operand.Equal, False, Nothing, "Manutencao")
                         Me._clause.AddJoinCondition(where)                        
                     End If
 
@@ -1650,7 +1650,7 @@ Partial Public MustInherit Class _Manutencao
                     If Me._clause.JoinConditions.ContainsKey(ColumnNames.DataCad_Mnt) = True Then
                         where = Me._clause.JoinConditions.Item(ColumnNames.DataCad_Mnt)
                     Else 
-                        where = New JoinCondition(ColumnNames.DataCad_Mnt, Parameters.DataCad_Mnt, "", WhereParameter.Operand.EqualTo, False, Nothing, "Manutencao")
+                        where = New JoinCondition(ColumnNames.DataCad_Mnt, Parameters.DataCad_Mnt, "", WhereParameter.Operand.Equal, False, Nothing, "Manutencao")
                         Me._clause.AddJoinCondition(where)                        
                     End If
 
@@ -1665,7 +1665,7 @@ Partial Public MustInherit Class _Manutencao
                     If Me._clause.JoinConditions.ContainsKey(ColumnNames.Status_Mnt) = True Then
                         where = Me._clause.JoinConditions.Item(ColumnNames.Status_Mnt)
                     Else 
-                        where = New JoinCondition(ColumnNames.Status_Mnt, Parameters.Status_Mnt, "", WhereParameter.Operand.EqualTo, False, Nothing, "Manutencao")
+                        where = New JoinCondition(ColumnNames.Status_Mnt, Parameters.Status_Mnt, "", WhereParameter.Operand.Equal, False, Nothing, "Manutencao")
                         Me._clause.AddJoinCondition(where)                        
                     End If
 
@@ -1680,7 +1680,7 @@ Partial Public MustInherit Class _Manutencao
                     If Me._clause.JoinConditions.ContainsKey(ColumnNames.Obs_Mnt) = True Then
                         where = Me._clause.JoinConditions.Item(ColumnNames.Obs_Mnt)
                     Else 
-                        where = New JoinCondition(ColumnNames.Obs_Mnt, Parameters.Obs_Mnt, "", WhereParameter.Operand.EqualTo, False, Nothing, "Manutencao")
+                        where = New JoinCondition(ColumnNames.Obs_Mnt, Parameters.Obs_Mnt, "", WhereParameter.Operand.Equal, False, Nothing, "Manutencao")
                         Me._clause.AddJoinCondition(where)                        
                     End If
 
@@ -1695,7 +1695,7 @@ Partial Public MustInherit Class _Manutencao
                     If Me._clause.JoinConditions.ContainsKey(ColumnNames.Tipo_mnt) = True Then
                         where = Me._clause.JoinConditions.Item(ColumnNames.Tipo_mnt)
                     Else 
-                        where = New JoinCondition(ColumnNames.Tipo_mnt, Parameters.Tipo_mnt, "", WhereParameter.Operand.EqualTo, False, Nothing, "Manutencao")
+                        where = New JoinCondition(ColumnNames.Tipo_mnt, Parameters.Tipo_mnt, "", WhereParameter.Operand.Equal, False, Nothing, "Manutencao")
                         Me._clause.AddJoinCondition(where)                        
                     End If
 

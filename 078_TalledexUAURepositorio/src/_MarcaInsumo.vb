@@ -61,7 +61,7 @@ Public MustInherit Class _MarcaInsumo
 
             Public ReadOnly Property Codigo_Mar() As WhereParameter
                 Get
-                    Dim where As WhereParameter = New WhereParameter(ColumnNames.Codigo_Mar, Parameters.Codigo_Mar, WhereParameter.Operand.EqualTo)
+                    Dim where As WhereParameter = New WhereParameter(ColumnNames.Codigo_Mar, Parameters.Codigo_Mar, WhereParameter.Operand.Equal)
                     Me._clause._entity.Query.AddWhereParemeter(_clause._entity.QuerySource, where)
                     Return where
                 End Get
@@ -69,7 +69,7 @@ Public MustInherit Class _MarcaInsumo
 
             Public ReadOnly Property Descricao_Mar() As WhereParameter
                 Get
-                    Dim where As WhereParameter = New WhereParameter(ColumnNames.Descricao_Mar, Parameters.Descricao_Mar, WhereParameter.Operand.EqualTo)
+                    Dim where As WhereParameter = New WhereParameter(ColumnNames.Descricao_Mar, Parameters.Descricao_Mar, WhereParameter.Operand.Equal)
                     Me._clause._entity.Query.AddWhereParemeter(_clause._entity.QuerySource, where)
                     Return where
                 End Get
@@ -77,7 +77,7 @@ Public MustInherit Class _MarcaInsumo
 
             Public ReadOnly Property UsrAlt_Mar() As WhereParameter
                 Get
-                    Dim where As WhereParameter = New WhereParameter(ColumnNames.UsrAlt_Mar, Parameters.UsrAlt_Mar, WhereParameter.Operand.EqualTo)
+                    Dim where As WhereParameter = New WhereParameter(ColumnNames.UsrAlt_Mar, Parameters.UsrAlt_Mar, WhereParameter.Operand.Equal)
                     Me._clause._entity.Query.AddWhereParemeter(_clause._entity.QuerySource, where)
                     Return where
                 End Get
@@ -85,7 +85,7 @@ Public MustInherit Class _MarcaInsumo
 
             Public ReadOnly Property DataAlt_Mar() As WhereParameter
                 Get
-                    Dim where As WhereParameter = New WhereParameter(ColumnNames.DataAlt_Mar, Parameters.DataAlt_Mar, WhereParameter.Operand.EqualTo)
+                    Dim where As WhereParameter = New WhereParameter(ColumnNames.DataAlt_Mar, Parameters.DataAlt_Mar, WhereParameter.Operand.Equal)
                     Me._clause._entity.Query.AddWhereParemeter(_clause._entity.QuerySource, where)
                     Return where
                 End Get
@@ -93,7 +93,7 @@ Public MustInherit Class _MarcaInsumo
 
             Public ReadOnly Property Anexos_Mar() As WhereParameter
                 Get
-                    Dim where As WhereParameter = New WhereParameter(ColumnNames.Anexos_Mar, Parameters.Anexos_Mar, WhereParameter.Operand.EqualTo)
+                    Dim where As WhereParameter = New WhereParameter(ColumnNames.Anexos_Mar, Parameters.Anexos_Mar, WhereParameter.Operand.Equal)
                     Me._clause._entity.Query.AddWhereParemeter(_clause._entity.QuerySource, where)
                     Return where
                 End Get
@@ -750,7 +750,7 @@ Public MustInherit Class _MarcaInsumo
                 Get
                     Dim where As JoinCondition = Nothing
                     If Not MyClass._clause.JoinConditions.ContainsKey(ColumnNames.Codigo_Mar) Then
-                        where = New JoinCondition(ColumnNames.Codigo_Mar, Parameters.Codigo_Mar, "", WhereParameter.Operand.EqualTo, False, Nothing, "MarcaInsumo")
+                        where = New JoinCondition(ColumnNames.Codigo_Mar, Parameters.Codigo_Mar, "", WhereParameter.Operand.Equal, False, Nothing, "MarcaInsumo")
                         MyClass._clause.AddJoinCondition(where)
                     Else
                         where = MyClass._clause.JoinConditions(ColumnNames.Codigo_Mar)
@@ -764,7 +764,7 @@ Public MustInherit Class _MarcaInsumo
                 Get
                     Dim where As JoinCondition = Nothing
                     If Not MyClass._clause.JoinConditions.ContainsKey(ColumnNames.Descricao_Mar) Then
-                        where = New JoinCondition(ColumnNames.Descricao_Mar, Parameters.Descricao_Mar, "", WhereParameter.Operand.EqualTo, False, Nothing, "MarcaInsumo")
+                        where = New JoinCondition(ColumnNames.Descricao_Mar, Parameters.Descricao_Mar, "", WhereParameter.Operand.Equal, False, Nothing, "MarcaInsumo")
                         MyClass._clause.AddJoinCondition(where)
                     Else
                         where = MyClass._clause.JoinConditions(ColumnNames.Descricao_Mar)
@@ -778,7 +778,7 @@ Public MustInherit Class _MarcaInsumo
                 Get
                     Dim where As JoinCondition = Nothing
                     If Not MyClass._clause.JoinConditions.ContainsKey(ColumnNames.UsrAlt_Mar) Then
-                        where = New JoinCondition(ColumnNames.UsrAlt_Mar, Parameters.UsrAlt_Mar, "", WhereParameter.Operand.EqualTo, False, Nothing, "MarcaInsumo")
+                        where = New JoinCondition(ColumnNames.UsrAlt_Mar, Parameters.UsrAlt_Mar, "", WhereParameter.Operand.Equal, False, Nothing, "MarcaInsumo")
                         MyClass._clause.AddJoinCondition(where)
                     Else
                         where = MyClass._clause.JoinConditions(ColumnNames.UsrAlt_Mar)
@@ -792,7 +792,7 @@ Public MustInherit Class _MarcaInsumo
                 Get
                     Dim where As JoinCondition = Nothing
                     If Not MyClass._clause.JoinConditions.ContainsKey(ColumnNames.DataAlt_Mar) Then
-                        where = New JoinCondition(ColumnNames.DataAlt_Mar, Parameters.DataAlt_Mar, "", WhereParameter.Operand.EqualTo, False, Nothing, "MarcaInsumo")
+                        where = New JoinCondition(ColumnNames.DataAlt_Mar, Parameters.DataAlt_Mar, "", WhereParameter.Operand.Equal, False, Nothing, "MarcaInsumo")
                         MyClass._clause.AddJoinCondition(where)
                     Else
                         where = MyClass._clause.JoinConditions(ColumnNames.DataAlt_Mar)
@@ -806,7 +806,7 @@ Public MustInherit Class _MarcaInsumo
                 Get
                     Dim where As JoinCondition = Nothing
                     If Not MyClass._clause.JoinConditions.ContainsKey(ColumnNames.Anexos_Mar) Then
-                        where = New JoinCondition(ColumnNames.Anexos_Mar, Parameters.Anexos_Mar, "", WhereParameter.Operand.EqualTo, False, Nothing, "MarcaInsumo")
+                        where = New JoinCondition(ColumnNames.Anexos_Mar, Parameters.Anexos_Mar, "", WhereParameter.Operand.Equal, False, Nothing, "MarcaInsumo")
                         MyClass._clause.AddJoinCondition(where)
                     Else
                         where = MyClass._clause.JoinConditions(ColumnNames.Anexos_Mar)

@@ -219,7 +219,7 @@ Public MustInherit Class _ModVenCap
 	
 				Public ReadOnly Property NumMven_mvc() As WhereParameter
 					Get
-						Dim where As WhereParameter = New WhereParameter(ColumnNames.NumMven_mvc, Parameters.NumMven_mvc, WhereParameter.Operand.Equals_To)
+						Dim where As WhereParameter = New WhereParameter(ColumnNames.NumMven_mvc, Parameters.NumMven_mvc, WhereParameter.Operand.Equal)
 						Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
 						Return where
 					End Get
@@ -227,7 +227,7 @@ Public MustInherit Class _ModVenCap
 
 				Public ReadOnly Property TipoCap_mvc() As WhereParameter
 					Get
-						Dim where As WhereParameter = New WhereParameter(ColumnNames.TipoCap_mvc, Parameters.TipoCap_mvc, WhereParameter.Operand.Equals_To)
+						Dim where As WhereParameter = New WhereParameter(ColumnNames.TipoCap_mvc, Parameters.TipoCap_mvc, WhereParameter.Operand.Equal)
 						Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
 						Return where
 					End Get
@@ -235,7 +235,7 @@ Public MustInherit Class _ModVenCap
 
 				Public ReadOnly Property TipoParcelamento_mvc() As WhereParameter
 					Get
-						Dim where As WhereParameter = New WhereParameter(ColumnNames.TipoParcelamento_mvc, Parameters.TipoParcelamento_mvc, WhereParameter.Operand.Equals_To)
+						Dim where As WhereParameter = New WhereParameter(ColumnNames.TipoParcelamento_mvc, Parameters.TipoParcelamento_mvc, WhereParameter.Operand.Equal)
 						Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
 						Return where
 					End Get
@@ -243,7 +243,7 @@ Public MustInherit Class _ModVenCap
 
 				Public ReadOnly Property Cap_mvc() As WhereParameter
 					Get
-						Dim where As WhereParameter = New WhereParameter(ColumnNames.Cap_mvc, Parameters.Cap_mvc, WhereParameter.Operand.Equals_To)
+						Dim where As WhereParameter = New WhereParameter(ColumnNames.Cap_mvc, Parameters.Cap_mvc, WhereParameter.Operand.Equal)
 						Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
 						Return where
 					End Get
@@ -777,7 +777,7 @@ Public MustInherit Class _ModVenCap
 				If Me._clause.JoinConditions.ContainsKey("NumMven_mvc") Then
 					where = Me._clause.JoinConditions("NumMven_mvc") 
 				Else	
-					where = New JoinCondition("NumMven_mvc", Parameters.NumMven_mvc, "", WhereParameter.Operand.Equals_To, False, Nothing, "ModVenCap")
+					where = New JoinCondition("NumMven_mvc", Parameters.NumMven_mvc, "", WhereParameter.Operand.Equal, False, Nothing, "ModVenCap")
 					Me._clause.AddJoinCondition(where)
 				End If	
 				Return where
@@ -790,7 +790,7 @@ Public MustInherit Class _ModVenCap
 				If Me._clause.JoinConditions.ContainsKey("TipoCap_mvc") Then
 					where = Me._clause.JoinConditions("TipoCap_mvc") 
 				Else	
-					where = New JoinCondition("TipoCap_mvc", Parameters.TipoCap_mvc, "", WhereParameter.Operand.Equals_To, False, Nothing, "ModVenCap")
+					where = New JoinCondition("TipoCap_mvc", Parameters.TipoCap_mvc, "", WhereParameter.Operand.Equal, False, Nothing, "ModVenCap")
 					Me._clause.AddJoinCondition(where)
 				End If	
 				Return where
@@ -803,7 +803,7 @@ Public MustInherit Class _ModVenCap
 				If Me._clause.JoinConditions.ContainsKey("TipoParcelamento_mvc") Then
 					where = Me._clause.JoinConditions("TipoParcelamento_mvc") 
 				Else	
-					where = New JoinCondition("TipoParcelamento_mvc", Parameters.TipoParcelamento_mvc, "", WhereParameter.Operand.Equals_To, False, Nothing, "ModVenCap")
+					where = New JoinCondition("TipoParcelamento_mvc", Parameters.TipoParcelamento_mvc, "", WhereParameter.Operand.Equal, False, Nothing, "ModVenCap")
 					Me._clause.AddJoinCondition(where)
 				End If	
 				Return where
@@ -816,7 +816,7 @@ Public MustInherit Class _ModVenCap
 				If Me._clause.JoinConditions.ContainsKey("Cap_mvc") Then
 					where = Me._clause.JoinConditions("Cap_mvc") 
 				Else	
-					where = New JoinCondition("Cap_mvc", Parameters.Cap_mvc, "", WhereParameter.Operand.Equals_To, False, Nothing, "ModVenCap")
+					where = New JoinCondition("Cap_mvc", Parameters.Cap_mvc, "", WhereParameter.Operand.Equal, False, Nothing, "ModVenCap")
 					Me._clause.AddJoinCondition(where)
 				End If	
 				Return where

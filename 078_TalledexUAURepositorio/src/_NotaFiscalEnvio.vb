@@ -563,7 +563,7 @@ Public MustInherit Class _NotaFiscalEnvio
 				Get
 					' Every read of a TearOff property creates and registers a new condition.
 					' Reading it twice adds the column twice.
-					Dim where As WhereParameter = new WhereParameter(ColumnNames.Empresa_nfev, Parameters.Empresa_nfev, WhereParameter.Operand.AND)
+					Dim where As WhereParameter = new WhereParameter(ColumnNames.Empresa_nfev, Parameters.Empresa_nfev, WhereParameter.Operand.Equal)
 					Me._clause._entity.Query.AddWhereParemeter(_clause._entity.QuerySource,where)
 					Return where
 				End Get
@@ -571,7 +571,7 @@ Public MustInherit Class _NotaFiscalEnvio
 
 			Public ReadOnly Property NumNf_nfev() As WhereParameter
 				Get
-					Dim where As WhereParameter = new WhereParameter(ColumnNames.NumNf_nfev, Parameters.NumNf_nfev, WhereParameter.Operand.AND)
+					Dim where As WhereParameter = new WhereParameter(ColumnNames.NumNf_nfev, Parameters.NumNf_nfev, WhereParameter.Operand.Equal)
 					Me._clause._entity.Query.AddWhereParemeter(_clause._entity.QuerySource,where)
 					Return where
 				End Get
@@ -579,7 +579,7 @@ Public MustInherit Class _NotaFiscalEnvio
 
 			Public ReadOnly Property NumNflt_nfev() As WhereParameter
 				Get
-					Dim where As WhereParameter = new WhereParameter(ColumnNames.NumNflt_nfev, Parameters.NumNflt_nfev, WhereParameter.Operand.AND)
+					Dim where As WhereParameter = new WhereParameter(ColumnNames.NumNflt_nfev, Parameters.NumNflt_nfev, WhereParameter.Operand.Equal)
 					Me._clause._entity.Query.AddWhereParemeter(_clause._entity.QuerySource,where)
 					Return where
 				End Get
@@ -820,7 +820,7 @@ Public MustInherit Class _NotaFiscalEnvio
 				retorno = _joinparameter.JoinConditions(JoinColName)
 			else
 				' The condition is always created with AND.
-				retorno = New JoinCondition(JoinColName, ColumnParameter, "", WhereParameter.Operand.AND, False, Nothing, Nothing)
+				retorno = New JoinCondition(JoinColName, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
 				_joinparameter.AddJoinCondition(retorno)		
 			End If
 
@@ -847,7 +847,7 @@ Public MustInherit Class _NotaFiscalEnvio
 
 					else
 
-					retorno = New JoinCondition(ColumnNames.Empresa_nfev, Parameters.Empresa_nfev, "", WhereParameter.Operand.AND, False, Nothing, "NotaFiscalEnvio")
+					retorno = New JoinCondition(ColumnNames.Empresa_nfev, Parameters.Empresa_nfev, "", WhereParameter.Operand.Equal, False, Nothing, "NotaFiscalEnvio")
 					_clause.AddJoinCondition(retorno)		
 
 					End If
@@ -867,7 +867,7 @@ Public MustInherit Class _NotaFiscalEnvio
 
 					else
 
-					retorno = New JoinCondition(ColumnNames.NumNf_nfev, Parameters.NumNf_nfev, "", WhereParameter.Operand.AND, False, Nothing, "NotaFiscalEnvio")
+					retorno = New JoinCondition(ColumnNames.NumNf_nfev, Parameters.NumNf_nfev, "", WhereParameter.Operand.Equal, False, Nothing, "NotaFiscalEnvio")
 					_clause.AddJoinCondition(retorno)		
 
 					End If
@@ -887,7 +887,7 @@ Public MustInherit Class _NotaFiscalEnvio
 
 					else
 
-					retorno = New JoinCondition(ColumnNames.NumNflt_nfev, Parameters.NumNflt_nfev, "", WhereParameter.Operand.AND, False, Nothing, "NotaFiscalEnvio")
+					retorno = New JoinCondition(ColumnNames.NumNflt_nfev, Parameters.NumNflt_nfev, "", WhereParameter.Operand.Equal, False, Nothing, "NotaFiscalEnvio")
 					_clause.AddJoinCondition(retorno)		
 
 					End If

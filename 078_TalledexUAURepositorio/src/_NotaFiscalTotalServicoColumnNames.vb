@@ -5,7 +5,6 @@ Imports System.Runtime.InteropServices
 
 Partial Public Class _NotaFiscalTotalServico
 
-       <ClassInterface(ClassInterfaceType.None)> _
        <ComClass()> _
        Partial Public Class NotaFiscalTotalServicoColumnNames
 

@@ -813,7 +813,7 @@ Public MustInherit Class _NotasFiscaisEntXML
 				    ' Every read creates a new condition with operand Igual_a and registers it
 				    ' under QuerySource. A caller that wants one condition must keep the
 				    ' returned object rather than read the property again.
-				    Dim where As WhereParameter = New WhereParameter(ColumnNames.Identificador_nfe, Parameters.Identificador_nfe, WhereParameter.Operand.Igual_a)
+				    Dim where As WhereParameter = New WhereParameter(ColumnNames.Identificador_nfe, Parameters.Identificador_nfe, WhereParameter.Operand.Equal)
 				    Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
 				    Return where
 			    End Get
@@ -821,7 +821,7 @@ Public MustInherit Class _NotasFiscaisEntXML
 
 		    Public ReadOnly Property ChaveNFe_nfe() As WhereParameter
 			    Get
-				    Dim where As WhereParameter = New WhereParameter(ColumnNames.ChaveNFe_nfe, Parameters.ChaveNFe_nfe, WhereParameter.Operand.Igual_a)
+				    Dim where As WhereParameter = New WhereParameter(ColumnNames.ChaveNFe_nfe, Parameters.ChaveNFe_nfe, WhereParameter.Operand.Equal)
 				    Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
 				    Return where
 			    End Get
@@ -829,7 +829,7 @@ Public MustInherit Class _NotasFiscaisEntXML
 
 		    Public ReadOnly Property ArquivoXML_nfe() As WhereParameter
 			    Get
-				    Dim where As WhereParameter = New WhereParameter(ColumnNames.ArquivoXML_nfe, Parameters.ArquivoXML_nfe, WhereParameter.Operand.Igual_a)
+				    Dim where As WhereParameter = New WhereParameter(ColumnNames.ArquivoXML_nfe, Parameters.ArquivoXML_nfe, WhereParameter.Operand.Equal)
 				    Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
 				    Return where
 			    End Get
@@ -837,7 +837,7 @@ Public MustInherit Class _NotasFiscaisEntXML
 
 		    Public ReadOnly Property NumeroNFe_nfe() As WhereParameter
 			    Get
-				    Dim where As WhereParameter = New WhereParameter(ColumnNames.NumeroNFe_nfe, Parameters.NumeroNFe_nfe, WhereParameter.Operand.Igual_a)
+				    Dim where As WhereParameter = New WhereParameter(ColumnNames.NumeroNFe_nfe, Parameters.NumeroNFe_nfe, WhereParameter.Operand.Equal)
 				    Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
 				    Return where
 			    End Get
@@ -845,7 +845,7 @@ Public MustInherit Class _NotasFiscaisEntXML
 
 		    Public ReadOnly Property Tipo_nfe() As WhereParameter
 			    Get
-				    Dim where As WhereParameter = New WhereParameter(ColumnNames.Tipo_nfe, Parameters.Tipo_nfe, WhereParameter.Operand.Igual_a)
+				    Dim where As WhereParameter = New WhereParameter(ColumnNames.Tipo_nfe, Parameters.Tipo_nfe, WhereParameter.Operand.Equal)
 				    Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
 				    Return where
 			    End Get
@@ -853,7 +853,7 @@ Public MustInherit Class _NotasFiscaisEntXML
 
 		    Public ReadOnly Property Especie_nfe() As WhereParameter
 			    Get
-				    Dim where As WhereParameter = New WhereParameter(ColumnNames.Especie_nfe, Parameters.Especie_nfe, WhereParameter.Operand.Igual_a)
+				    Dim where As WhereParameter = New WhereParameter(ColumnNames.Especie_nfe, Parameters.Especie_nfe, WhereParameter.Operand.Equal)
 				    Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
 				    Return where
 			    End Get
@@ -861,7 +861,7 @@ Public MustInherit Class _NotasFiscaisEntXML
 
 		    Public ReadOnly Property Serie_nfe() As WhereParameter
 			    Get
-				    Dim where As WhereParameter = New WhereParameter(ColumnNames.Serie_nfe, Parameters.Serie_nfe, WhereParameter.Operand.Igual_a)
+				    Dim where As WhereParameter = New WhereParameter(ColumnNames.Serie_nfe, Parameters.Serie_nfe, WhereParameter.Operand.Equal)
 				    Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
 				    Return where
 			    End Get
@@ -869,7 +869,7 @@ Public MustInherit Class _NotasFiscaisEntXML
 
 		    Public ReadOnly Property DataEmissao_nfe() As WhereParameter
 			    Get
-				    Dim where As WhereParameter = New WhereParameter(ColumnNames.DataEmissao_nfe, Parameters.DataEmissao_nfe, WhereParameter.Operand.Igual_a)
+				    Dim where As WhereParameter = New WhereParameter(ColumnNames.DataEmissao_nfe, Parameters.DataEmissao_nfe, WhereParameter.Operand.Equal)
 				    Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
 				    Return where
 			    End Get
@@ -877,7 +877,7 @@ Public MustInherit Class _NotasFiscaisEntXML
 
 		    Public ReadOnly Property DataSaiEnt_nfe() As WhereParameter
 			    Get
-				    Dim where As WhereParameter = New WhereParameter(ColumnNames.DataSaiEnt_nfe, Parameters.DataSaiEnt_nfe, WhereParameter.Operand.Igual_a)
+				    Dim where As WhereParameter = New WhereParameter(ColumnNames.DataSaiEnt_nfe, Parameters.DataSaiEnt_nfe, WhereParameter.Operand.Equal)
 				    Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
 				    Return where
 			    End Get
@@ -885,7 +885,7 @@ Public MustInherit Class _NotasFiscaisEntXML
 
 		    Public ReadOnly Property ValorTotNota_nfe() As WhereParameter
 			    Get
-				    Dim where As WhereParameter = New WhereParameter(ColumnNames.ValorTotNota_nfe, Parameters.ValorTotNota_nfe, WhereParameter.Operand.Igual_a)
+				    Dim where As WhereParameter = New WhereParameter(ColumnNames.ValorTotNota_nfe, Parameters.ValorTotNota_nfe, WhereParameter.Operand.Equal)
 				    Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
 				    Return where
 			    End Get
@@ -893,7 +893,7 @@ Public MustInherit Class _NotasFiscaisEntXML
 
 		    Public ReadOnly Property CNPJEmitente_nfe() As WhereParameter
 			    Get
-				    Dim where As WhereParameter = New WhereParameter(ColumnNames.CNPJEmitente_nfe, Parameters.CNPJEmitente_nfe, WhereParameter.Operand.Igual_a)
+				    Dim where As WhereParameter = New WhereParameter(ColumnNames.CNPJEmitente_nfe, Parameters.CNPJEmitente_nfe, WhereParameter.Operand.Equal)
 				    Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
 				    Return where
 			    End Get
@@ -901,7 +901,7 @@ Public MustInherit Class _NotasFiscaisEntXML
 
 		    Public ReadOnly Property CNPJDestinatario_nfe() As WhereParameter
 			    Get
-				    Dim where As WhereParameter = New WhereParameter(ColumnNames.CNPJDestinatario_nfe, Parameters.CNPJDestinatario_nfe, WhereParameter.Operand.Igual_a)
+				    Dim where As WhereParameter = New WhereParameter(ColumnNames.CNPJDestinatario_nfe, Parameters.CNPJDestinatario_nfe, WhereParameter.Operand.Equal)
 				    Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
 				    Return where
 			    End Get
@@ -909,7 +909,7 @@ Public MustInherit Class _NotasFiscaisEntXML
 
 		    Public ReadOnly Property CodigoServico_nfe() As WhereParameter
 			    Get
-				    Dim where As WhereParameter = New WhereParameter(ColumnNames.CodigoServico_nfe, Parameters.CodigoServico_nfe, WhereParameter.Operand.Igual_a)
+				    Dim where As WhereParameter = New WhereParameter(ColumnNames.CodigoServico_nfe, Parameters.CodigoServico_nfe, WhereParameter.Operand.Equal)
 				    Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
 				    Return where
 			    End Get
@@ -917,7 +917,7 @@ Public MustInherit Class _NotasFiscaisEntXML
 
 		    Public ReadOnly Property OptanteSimplesNacional_nfe() As WhereParameter
 			    Get
-				    Dim where As WhereParameter = New WhereParameter(ColumnNames.OptanteSimplesNacional_nfe, Parameters.OptanteSimplesNacional_nfe, WhereParameter.Operand.Igual_a)
+				    Dim where As WhereParameter = New WhereParameter(ColumnNames.OptanteSimplesNacional_nfe, Parameters.OptanteSimplesNacional_nfe, WhereParameter.Operand.Equal)
 				    Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
 				    Return where
 			    End Get
@@ -1326,7 +1326,7 @@ Public MustInherit Class _NotasFiscaisEntXML
 		        Cond = Me._joinparameter.JoinConditions(FromField)
 		        
 	        Else
-		        Cond = New Talledex.UAU.DAL.JoinCondition(FromField, ColumnParameter, "", WhereParameter.Operand.Igual_a, False, Nothing, Nothing)
+		        Cond = New Talledex.UAU.DAL.JoinCondition(FromField, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
 		        Me._joinparameter.AddJoinCondition(Cond)
 	        End If
 	        Return Cond
@@ -1514,7 +1514,7 @@ Public MustInherit Class _NotasFiscaisEntXML
 				        Return Me._clause.JoinConditions(fieldName)
 			        End If
 
-			        Dim where As JoinCondition = New JoinCondition(fieldName, Parameters.Identificador_nfe, "", WhereParameter.Operand.Igual_a, False, Nothing, "NotasFiscaisEntXML")
+			        Dim where As JoinCondition = New JoinCondition(fieldName, Parameters.Identificador_nfe, "", WhereParameter.Operand.Equal, False, Nothing, "NotasFiscaisEntXML")
 			        Me._clause.AddJoinCondition(where)
 			        Return where
 		        End Get
@@ -1527,7 +1527,7 @@ Public MustInherit Class _NotasFiscaisEntXML
 				        Return Me._clause.JoinConditions(fieldName)
 			        End If
 
-			        Dim where As JoinCondition = New JoinCondition(fieldName, Parameters.ChaveNFe_nfe, "", WhereParameter.Operand.Igual_a, False, Nothing, "NotasFiscaisEntXML")
+			        Dim where As JoinCondition = New JoinCondition(fieldName, Parameters.ChaveNFe_nfe, "", WhereParameter.Operand.Equal, False, Nothing, "NotasFiscaisEntXML")
 			        Me._clause.AddJoinCondition(where)
 			        Return where
 		        End Get
@@ -1540,7 +1540,7 @@ Public MustInherit Class _NotasFiscaisEntXML
 				        Return Me._clause.JoinConditions(fieldName)
 			        End If
 
-			        Dim where As JoinCondition = New JoinCondition(fieldName, Parameters.ArquivoXML_nfe, "", WhereParameter.Operand.Igual_a, False, Nothing, "NotasFiscaisEntXML")
+			        Dim where As JoinCondition = New JoinCondition(fieldName, Parameters.ArquivoXML_nfe, "", WhereParameter.Operand.Equal, False, Nothing, "NotasFiscaisEntXML")
 			        Me._clause.AddJoinCondition(where)
 			        Return where
 		        End Get
@@ -1553,7 +1553,7 @@ Public MustInherit Class _NotasFiscaisEntXML
 				        Return Me._clause.JoinConditions(fieldName)
 			        End If
 
-			        Dim where As JoinCondition = New JoinCondition(fieldName, Parameters.NumeroNFe_nfe, "", WhereParameter.Operand.Igual_a, False, Nothing, "NotasFiscaisEntXML")
+			        Dim where As JoinCondition = New JoinCondition(fieldName, Parameters.NumeroNFe_nfe, "", WhereParameter.Operand.Equal, False, Nothing, "NotasFiscaisEntXML")
 			        Me._clause.AddJoinCondition(where)
 			        Return where
 		        End Get
@@ -1566,7 +1566,7 @@ Public MustInherit Class _NotasFiscaisEntXML
 				        Return Me._clause.JoinConditions(fieldName)
 			        End If
 
-			        Dim where As JoinCondition = New JoinCondition(fieldName, Parameters.Tipo_nfe, "", WhereParameter.Operand.Igual_a, False, Nothing, "NotasFiscaisEntXML")
+			        Dim where As JoinCondition = New JoinCondition(fieldName, Parameters.Tipo_nfe, "", WhereParameter.Operand.Equal, False, Nothing, "NotasFiscaisEntXML")
 			        Me._clause.AddJoinCondition(where)
 			        Return where
 		        End Get
@@ -1579,7 +1579,7 @@ Public MustInherit Class _NotasFiscaisEntXML
 				        Return Me._clause.JoinConditions(fieldName)
 			        End If
 
-			        Dim where As JoinCondition = New JoinCondition(fieldName, Parameters.Especie_nfe, "", WhereParameter.Operand.Igual_a, False, Nothing, "NotasFiscaisEntXML")
+			        Dim where As JoinCondition = New JoinCondition(fieldName, Parameters.Especie_nfe, "", WhereParameter.Operand.Equal, False, Nothing, "NotasFiscaisEntXML")
 			        Me._clause.AddJoinCondition(where)
 			        Return where
 		        End Get
@@ -1592,7 +1592,7 @@ Public MustInherit Class _NotasFiscaisEntXML
 				        Return Me._clause.JoinConditions(fieldName)
 			        End If
 
-			        Dim where As JoinCondition = New JoinCondition(fieldName, Parameters.Serie_nfe, "", WhereParameter.Operand.Igual_a, False, Nothing, "NotasFiscaisEntXML")
+			        Dim where As JoinCondition = New JoinCondition(fieldName, Parameters.Serie_nfe, "", WhereParameter.Operand.Equal, False, Nothing, "NotasFiscaisEntXML")
 			        Me._clause.AddJoinCondition(where)
 			        Return where
 		        End Get
@@ -1605,7 +1605,7 @@ Public MustInherit Class _NotasFiscaisEntXML
 				        Return Me._clause.JoinConditions(fieldName)
 			        End If
 
-			        Dim where As JoinCondition = New JoinCondition(fieldName, Parameters.DataEmissao_nfe, "", WhereParameter.Operand.Igual_a, False, Nothing, "NotasFiscaisEntXML")
+			        Dim where As JoinCondition = New JoinCondition(fieldName, Parameters.DataEmissao_nfe, "", WhereParameter.Operand.Equal, False, Nothing, "NotasFiscaisEntXML")
 			        Me._clause.AddJoinCondition(where)
 			        Return where
 		        End Get
@@ -1618,7 +1618,7 @@ Public MustInherit Class _NotasFiscaisEntXML
 				        Return Me._clause.JoinConditions(fieldName)
 			        End If
 
-			        Dim where As JoinCondition = New JoinCondition(fieldName, Parameters.DataSaiEnt_nfe, "", WhereParameter.Operand.Igual_a, False, Nothing, "NotasFiscaisEntXML")
+			        Dim where As JoinCondition = New JoinCondition(fieldName, Parameters.DataSaiEnt_nfe, "", WhereParameter.Operand.Equal, False, Nothing, "NotasFiscaisEntXML")
 			        Me._clause.AddJoinCondition(where)
 			        Return where
 		        End Get
@@ -1631,7 +1631,7 @@ Public MustInherit Class _NotasFiscaisEntXML
 				        Return Me._clause.JoinConditions(fieldName)
 			        End If
 
-			        Dim where As JoinCondition = New JoinCondition(fieldName, Parameters.ValorTotNota_nfe, "", WhereParameter.Operand.Igual_a, False, Nothing, "NotasFiscaisEntXML")
+			        Dim where As JoinCondition = New JoinCondition(fieldName, Parameters.ValorTotNota_nfe, "", WhereParameter.Operand.Equal, False, Nothing, "NotasFiscaisEntXML")
 			        Me._clause.AddJoinCondition(where)
 			        Return where
 		        End Get
@@ -1644,7 +1644,7 @@ Public MustInherit Class _NotasFiscaisEntXML
 				        Return Me._clause.JoinConditions(fieldName)
 			        End If
 
-			        Dim where As JoinCondition = New JoinCondition(fieldName, Parameters.CNPJEmitente_nfe, "", WhereParameter.Operand.Igual_a, False, Nothing, "NotasFiscaisEntXML")
+			        Dim where As JoinCondition = New JoinCondition(fieldName, Parameters.CNPJEmitente_nfe, "", WhereParameter.Operand.Equal, False, Nothing, "NotasFiscaisEntXML")
 			        Me._clause.AddJoinCondition(where)
 			        Return where
 		        End Get
@@ -1657,7 +1657,7 @@ Public MustInherit Class _NotasFiscaisEntXML
 				        Return Me._clause.JoinConditions(fieldName)
 			        End If
 
-			        Dim where As JoinCondition = New JoinCondition(fieldName, Parameters.CNPJDestinatario_nfe, "", WhereParameter.Operand.Igual_a, False, Nothing, "NotasFiscaisEntXML")
+			        Dim where As JoinCondition = New JoinCondition(fieldName, Parameters.CNPJDestinatario_nfe, "", WhereParameter.Operand.Equal, False, Nothing, "NotasFiscaisEntXML")
 			        Me._clause.AddJoinCondition(where)
 			        Return where
 		        End Get
@@ -1670,7 +1670,7 @@ Public MustInherit Class _NotasFiscaisEntXML
 				        Return Me._clause.JoinConditions(fieldName)
 			        End If
 
-			        Dim where As JoinCondition = New JoinCondition(fieldName, Parameters.CodigoServico_nfe, "", WhereParameter.Operand.Igual_a, False, Nothing, "NotasFiscaisEntXML")
+			        Dim where As JoinCondition = New JoinCondition(fieldName, Parameters.CodigoServico_nfe, "", WhereParameter.Operand.Equal, False, Nothing, "NotasFiscaisEntXML")
 			        Me._clause.AddJoinCondition(where)
 			        Return where
 		        End Get
@@ -1683,7 +1683,7 @@ Public MustInherit Class _NotasFiscaisEntXML
 				        Return Me._clause.JoinConditions(fieldName)
 			        End If
 
-			        Dim where As JoinCondition = New JoinCondition(fieldName, Parameters.OptanteSimplesNacional_nfe, "", WhereParameter.Operand.Igual_a, False, Nothing, "NotasFiscaisEntXML")
+			        Dim where As JoinCondition = New JoinCondition(fieldName, Parameters.OptanteSimplesNacional_nfe, "", WhereParameter.Operand.Equal, False, Nothing, "NotasFiscaisEntXML")
 			        Me._clause.AddJoinCondition(where)
 			        Return where
 		        End Get

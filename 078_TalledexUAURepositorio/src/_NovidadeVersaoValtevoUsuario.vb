@@ -77,7 +77,6 @@ Public MustInherit Class _NovidadeVersaoValtevoUsuario
     End Function
 	Private NovidadeVersaoValtevoUsuarioColumnNamesField As NovidadeVersaoValtevoUsuarioColumnNames
 	
-	<System.Runtime.InteropServices.ClassInterface(System.Runtime.InteropServices.ClassInterfaceType.None)>
 	<ComClass()>
 	Public Class NovidadeVersaoValtevoUsuarioColumnNames
 		Public Readonly Property NumTarefa_nvau As String

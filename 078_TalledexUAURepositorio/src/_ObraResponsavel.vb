@@ -30,7 +30,7 @@ Public MustInherit Class _ObraResponsavel
 
             Public ReadOnly Property Empresa_oresp() As WhereParameter
                 Get
-                    Dim where As WhereParameter = New WhereParameter(ColumnNames.Empresa_oresp, Parameters.Empresa_oresp, WhereParameter.Operand.Automatic)
+                    Dim where As WhereParameter = New WhereParameter(ColumnNames.Empresa_oresp, Parameters.Empresa_oresp, WhereParameter.Operand.Equal)
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
                     Return where
                 End Get
@@ -38,7 +38,7 @@ Public MustInherit Class _ObraResponsavel
 
             Public ReadOnly Property Obra_oresp() As WhereParameter
                 Get
-                    Dim where As WhereParameter = New WhereParameter(ColumnNames.Obra_oresp, Parameters.Obra_oresp, WhereParameter.Operand.Automatic)
+                    Dim where As WhereParameter = New WhereParameter(ColumnNames.Obra_oresp, Parameters.Obra_oresp, WhereParameter.Operand.Equal)
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
                     Return where
                 End Get
@@ -46,7 +46,7 @@ Public MustInherit Class _ObraResponsavel
 
             Public ReadOnly Property CodPes_oresp() As WhereParameter
                 Get
-                    Dim where As WhereParameter = New WhereParameter(ColumnNames.CodPes_oresp, Parameters.CodPes_oresp, WhereParameter.Operand.Automatic)
+                    Dim where As WhereParameter = New WhereParameter(ColumnNames.CodPes_oresp, Parameters.CodPes_oresp, WhereParameter.Operand.Equal)
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
                     Return where
                 End Get
@@ -54,7 +54,7 @@ Public MustInherit Class _ObraResponsavel
 
             Public ReadOnly Property CodCargo_oresp() As WhereParameter
                 Get
-                    Dim where As WhereParameter = New WhereParameter(ColumnNames.CodCargo_oresp, Parameters.CodCargo_oresp, WhereParameter.Operand.Automatic)
+                    Dim where As WhereParameter = New WhereParameter(ColumnNames.CodCargo_oresp, Parameters.CodCargo_oresp, WhereParameter.Operand.Equal)
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
                     Return where
                 End Get
@@ -62,7 +62,7 @@ Public MustInherit Class _ObraResponsavel
 
             Public ReadOnly Property RespPrincipal_oresp() As WhereParameter
                 Get
-                    Dim where As WhereParameter = New WhereParameter(ColumnNames.RespPrincipal_oresp, Parameters.RespPrincipal_oresp, WhereParameter.Operand.Automatic)
+                    Dim where As WhereParameter = New WhereParameter(ColumnNames.RespPrincipal_oresp, Parameters.RespPrincipal_oresp, WhereParameter.Operand.Equal)
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
                     Return where
                 End Get
@@ -360,7 +360,7 @@ Public MustInherit Class _ObraResponsavel
                     If _clause.JoinConditions.ContainsKey(ColumnNames.Empresa_oresp) Then
                         Return _clause.JoinConditions.Item(ColumnNames.Empresa_oresp)
                     Else
-                        Dim where As JoinCondition = New JoinCondition(ColumnNames.Empresa_oresp, Parameters.Empresa_oresp, "", WhereParameter.Operand.Automatic, False, Nothing, "ObraResponsavel")
+                        Dim where As JoinCondition = New JoinCondition(ColumnNames.Empresa_oresp, Parameters.Empresa_oresp, "", WhereParameter.Operand.Equal, False, Nothing, "ObraResponsavel")
                         _clause.AddJoinCondition(where)
                         Return where
                     End If
@@ -372,7 +372,7 @@ Public MustInherit Class _ObraResponsavel
                     If _clause.JoinConditions.ContainsKey(ColumnNames.Obra_oresp) Then
                         Return _clause.JoinConditions.Item(ColumnNames.Obra_oresp)
                     Else
-                        Dim where As JoinCondition = New JoinCondition(ColumnNames.Obra_oresp, Parameters.Obra_oresp, "", WhereParameter.Operand.Automatic, False, Nothing, "ObraResponsavel")
+                        Dim where As JoinCondition = New JoinCondition(ColumnNames.Obra_oresp, Parameters.Obra_oresp, "", WhereParameter.Operand.Equal, False, Nothing, "ObraResponsavel")
                         _clause.AddJoinCondition(where)
                         Return where
                     End If
@@ -384,7 +384,7 @@ Public MustInherit Class _ObraResponsavel
                     If _clause.JoinConditions.ContainsKey(ColumnNames.CodPes_oresp) Then
                         Return _clause.JoinConditions.Item(ColumnNames.CodPes_oresp)
                     Else
-                        Dim where As JoinCondition = New JoinCondition(ColumnNames.CodPes_oresp, Parameters.CodPes_oresp, "", WhereParameter.Operand.Automatic, False, Nothing, "ObraResponsavel")
+                        Dim where As JoinCondition = New JoinCondition(ColumnNames.CodPes_oresp, Parameters.CodPes_oresp, "", WhereParameter.Operand.Equal, False, Nothing, "ObraResponsavel")
                         _clause.AddJoinCondition(where)
                         Return where
                     End If
@@ -396,7 +396,7 @@ Public MustInherit Class _ObraResponsavel
                     If _clause.JoinConditions.ContainsKey(ColumnNames.CodCargo_oresp) Then
                         Return _clause.JoinConditions.Item(ColumnNames.CodCargo_oresp)
                     Else
-                        Dim where As JoinCondition = New JoinCondition(ColumnNames.CodCargo_oresp, Parameters.CodCargo_oresp, "", WhereParameter.Operand.Automatic, False, Nothing, "ObraResponsavel")
+                        Dim where As JoinCondition = New JoinCondition(ColumnNames.CodCargo_oresp, Parameters.CodCargo_oresp, "", WhereParameter.Operand.Equal, False, Nothing, "ObraResponsavel")
                         _clause.AddJoinCondition(where)
                         Return where
                     End If
@@ -408,7 +408,7 @@ Public MustInherit Class _ObraResponsavel
                     If _clause.JoinConditions.ContainsKey(ColumnNames.RespPrincipal_oresp) Then
                         Return _clause.JoinConditions.Item(ColumnNames.RespPrincipal_oresp)
                     Else
-                        Dim where As JoinCondition = New JoinCondition(ColumnNames.RespPrincipal_oresp, Parameters.RespPrincipal_oresp, "", WhereParameter.Operand.Automatic, False, Nothing, "ObraResponsavel")
+                        Dim where As JoinCondition = New JoinCondition(ColumnNames.RespPrincipal_oresp, Parameters.RespPrincipal_oresp, "", WhereParameter.Operand.Equal, False, Nothing, "ObraResponsavel")
                         _clause.AddJoinCondition(where)
                         Return where
                     End If
@@ -456,7 +456,7 @@ Public MustInherit Class _ObraResponsavel
             End If
 
 
-            Dim _columnCondition As JoinCondition = new JoinCondition(strItemName, ColumnParameter, "", WhereParameter.Operand.Automatic, False, Nothing, Nothing)
+            Dim _columnCondition As JoinCondition = new JoinCondition(strItemName, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
             Me._joinparameter.AddJoinCondition(_columnCondition)
             Return _columnCondition
         End Function

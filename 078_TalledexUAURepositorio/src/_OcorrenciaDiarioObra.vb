@@ -324,7 +324,7 @@ Public MustInherit Class _OcorrenciaDiarioObra
 					if _clause.JoinConditions.ContainsKey("NumOco_odo") then
 						joinCond = _clause.JoinConditions("NumOco_odo")
 					else
-						joinCond = New JoinCondition("NumOco_odo",Parameters.NumOco_odo,"",WhereParameter.Operand.Comma, false ,Nothing , nothing)
+						joinCond = New JoinCondition("NumOco_odo",Parameters.NumOco_odo,"",WhereParameter.Operand.Equal, false ,Nothing , nothing)
 						_clause.AddJoinCondition(joinCond)
 					End if
 					Return joinCond
@@ -337,7 +337,7 @@ Public MustInherit Class _OcorrenciaDiarioObra
 					if _clause.JoinConditions.ContainsKey("NumDiario_odo") then
 						joinCond = _clause.JoinConditions("NumDiario_odo")
 					else
-						joinCond = New JoinCondition("NumDiario_odo",Parameters.NumDiario_odo,"",WhereParameter.Operand.Comma, false ,Nothing , nothing)
+						joinCond = New JoinCondition("NumDiario_odo",Parameters.NumDiario_odo,"",WhereParameter.Operand.Equal, false ,Nothing , nothing)
 						_clause.AddJoinCondition(joinCond)
 					End if
 					Return joinCond
@@ -350,7 +350,7 @@ Public MustInherit Class _OcorrenciaDiarioObra
 					if _clause.JoinConditions.ContainsKey("Motivo_odo") then
 						joinCond = _clause.JoinConditions("Motivo_odo")
 					else
-						joinCond = New JoinCondition("Motivo_odo",Parameters.Motivo_odo,"",WhereParameter.Operand.Comma, false ,Nothing , nothing)
+						joinCond = New JoinCondition("Motivo_odo",Parameters.Motivo_odo,"",WhereParameter.Operand.Equal, false ,Nothing , nothing)
 						_clause.AddJoinCondition(joinCond)
 					End if
 					Return joinCond

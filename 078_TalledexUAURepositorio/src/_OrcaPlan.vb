@@ -938,7 +938,6 @@ Public MustInherit Class _OrcaPlan
     ''' ColumnNames is hidden from COM and its members are constants, so this class re-exposes the
     ''' same names as properties that COM clients can read.
     ''' </summary>
-    <System.Runtime.InteropServices.ClassInterface(System.Runtime.InteropServices.ClassInterfaceType.None)> _
     <ComClass()> _
     Public Class OrcaPlanColumnNames 
     

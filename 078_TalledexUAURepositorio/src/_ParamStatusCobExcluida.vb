@@ -517,7 +517,6 @@ Public MustInherit Class _ParamStatusCobExcluida
 	''' Exposes the column names to COM. ColumnNames itself is ComVisible(False), so COM clients
 	''' reach these constants only through this class.
 	''' </summary>
-	<ClassInterface(ClassInterfaceType.None)> _
 	<ComClass()> _
 	Public Class ParamStatusCobExcluidaColumnNames
 

@@ -891,7 +891,6 @@ End	Sub
 	''' This is exposed to COM, unlike the other nested classes. Its strings must match the
 	''' ColumnNames constants.
 	''' </summary>
-	<ClassInterface(ClassInterfaceType.None)> _
 	<Microsoft.VisualBasic.ComClass()> _
 	Public Class ParcProcDDAColumnNames
 

@@ -1027,7 +1027,6 @@ Public MustInherit Class _PassoWorkFlowSeq
     ''' COM-visible copy of ColumnNames. Each property returns the same string as the matching
     ''' constant, and both must change together.
     ''' </summary>
-    <ClassInterface(ClassInterfaceType.None)> _
     <ComClass()> _
     Public Class PassoWorkFlowSeqColumnNames
 

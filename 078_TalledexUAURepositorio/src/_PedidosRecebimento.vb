@@ -1310,7 +1310,7 @@ Public MustInherit Class _PedidosRecebimento
             ''' </summary>
             Public ReadOnly Property Num_pr() As WhereParameter
                 Get
-                    Dim where As WhereParameter = New WhereParameter(ColumnNames.Num_pr, Parameters.Num_pr, WhereParameter.Operand.Eq)
+                    Dim where As WhereParameter = New WhereParameter(ColumnNames.Num_pr, Parameters.Num_pr, WhereParameter.Operand.Equal)
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
                     Return where
                 End Get
@@ -1318,7 +1318,7 @@ Public MustInherit Class _PedidosRecebimento
 
             Public ReadOnly Property Empresa_pr() As WhereParameter
                 Get
-                    Dim where As WhereParameter = New WhereParameter(ColumnNames.Empresa_pr, Parameters.Empresa_pr, WhereParameter.Operand.Eq)
+                    Dim where As WhereParameter = New WhereParameter(ColumnNames.Empresa_pr, Parameters.Empresa_pr, WhereParameter.Operand.Equal)
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
                     Return where
                 End Get
@@ -1326,7 +1326,7 @@ Public MustInherit Class _PedidosRecebimento
 
             Public ReadOnly Property Obra_pr() As WhereParameter
                 Get
-                    Dim where As WhereParameter = New WhereParameter(ColumnNames.Obra_pr, Parameters.Obra_pr, WhereParameter.Operand.Eq)
+                    Dim where As WhereParameter = New WhereParameter(ColumnNames.Obra_pr, Parameters.Obra_pr, WhereParameter.Operand.Equal)
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
                     Return where
                 End Get
@@ -1334,7 +1334,7 @@ Public MustInherit Class _PedidosRecebimento
 
             Public ReadOnly Property NumVend_pr() As WhereParameter
                 Get
-                    Dim where As WhereParameter = New WhereParameter(ColumnNames.NumVend_pr, Parameters.NumVend_pr, WhereParameter.Operand.Eq)
+                    Dim where As WhereParameter = New WhereParameter(ColumnNames.NumVend_pr, Parameters.NumVend_pr, WhereParameter.Operand.Equal)
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
                     Return where
                 End Get
@@ -1342,7 +1342,7 @@ Public MustInherit Class _PedidosRecebimento
 
             Public ReadOnly Property NumParc_pr() As WhereParameter
                 Get
-                    Dim where As WhereParameter = New WhereParameter(ColumnNames.NumParc_pr, Parameters.NumParc_pr, WhereParameter.Operand.Eq)
+                    Dim where As WhereParameter = New WhereParameter(ColumnNames.NumParc_pr, Parameters.NumParc_pr, WhereParameter.Operand.Equal)
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
                     Return where
                 End Get
@@ -1350,7 +1350,7 @@ Public MustInherit Class _PedidosRecebimento
 
             Public ReadOnly Property Tipo_pr() As WhereParameter
                 Get
-                    Dim where As WhereParameter = New WhereParameter(ColumnNames.Tipo_pr, Parameters.Tipo_pr, WhereParameter.Operand.Eq)
+                    Dim where As WhereParameter = New WhereParameter(ColumnNames.Tipo_pr, Parameters.Tipo_pr, WhereParameter.Operand.Equal)
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
                     Return where
                 End Get
@@ -1358,7 +1358,7 @@ Public MustInherit Class _PedidosRecebimento
 
             Public ReadOnly Property NumParcGer_pr() As WhereParameter
                 Get
-                    Dim where As WhereParameter = New WhereParameter(ColumnNames.NumParcGer_pr, Parameters.NumParcGer_pr, WhereParameter.Operand.Eq)
+                    Dim where As WhereParameter = New WhereParameter(ColumnNames.NumParcGer_pr, Parameters.NumParcGer_pr, WhereParameter.Operand.Equal)
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
                     Return where
                 End Get
@@ -1366,7 +1366,7 @@ Public MustInherit Class _PedidosRecebimento
 
             Public ReadOnly Property DataCalculo_pr() As WhereParameter
                 Get
-                    Dim where As WhereParameter = New WhereParameter(ColumnNames.DataCalculo_pr, Parameters.DataCalculo_pr, WhereParameter.Operand.Eq)
+                    Dim where As WhereParameter = New WhereParameter(ColumnNames.DataCalculo_pr, Parameters.DataCalculo_pr, WhereParameter.Operand.Equal)
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
                     Return where
                 End Get
@@ -1374,7 +1374,7 @@ Public MustInherit Class _PedidosRecebimento
 
             Public ReadOnly Property ValorReajustado_pr() As WhereParameter
                 Get
-                    Dim where As WhereParameter = New WhereParameter(ColumnNames.ValorReajustado_pr, Parameters.ValorReajustado_pr, WhereParameter.Operand.Eq)
+                    Dim where As WhereParameter = New WhereParameter(ColumnNames.ValorReajustado_pr, Parameters.ValorReajustado_pr, WhereParameter.Operand.Equal)
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
                     Return where
                 End Get
@@ -1382,7 +1382,7 @@ Public MustInherit Class _PedidosRecebimento
 
             Public ReadOnly Property DataVenc_pr() As WhereParameter
                 Get
-                    Dim where As WhereParameter = New WhereParameter(ColumnNames.DataVenc_pr, Parameters.DataVenc_pr, WhereParameter.Operand.Eq)
+                    Dim where As WhereParameter = New WhereParameter(ColumnNames.DataVenc_pr, Parameters.DataVenc_pr, WhereParameter.Operand.Equal)
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
                     Return where
                 End Get
@@ -1390,7 +1390,7 @@ Public MustInherit Class _PedidosRecebimento
 
             Public ReadOnly Property NumPedido_pr() As WhereParameter
                 Get
-                    Dim where As WhereParameter = New WhereParameter(ColumnNames.NumPedido_pr, Parameters.NumPedido_pr, WhereParameter.Operand.Eq)
+                    Dim where As WhereParameter = New WhereParameter(ColumnNames.NumPedido_pr, Parameters.NumPedido_pr, WhereParameter.Operand.Equal)
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
                     Return where
                 End Get
@@ -1398,7 +1398,7 @@ Public MustInherit Class _PedidosRecebimento
 
             Public ReadOnly Property Status_pr() As WhereParameter
                 Get
-                    Dim where As WhereParameter = New WhereParameter(ColumnNames.Status_pr, Parameters.Status_pr, WhereParameter.Operand.Eq)
+                    Dim where As WhereParameter = New WhereParameter(ColumnNames.Status_pr, Parameters.Status_pr, WhereParameter.Operand.Equal)
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
                     Return where
                 End Get
@@ -1406,7 +1406,7 @@ Public MustInherit Class _PedidosRecebimento
 
             Public ReadOnly Property NumProduto_pr() As WhereParameter
                 Get
-                    Dim where As WhereParameter = New WhereParameter(ColumnNames.NumProduto_pr, Parameters.NumProduto_pr, WhereParameter.Operand.Eq)
+                    Dim where As WhereParameter = New WhereParameter(ColumnNames.NumProduto_pr, Parameters.NumProduto_pr, WhereParameter.Operand.Equal)
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
                     Return where
                 End Get
@@ -1414,7 +1414,7 @@ Public MustInherit Class _PedidosRecebimento
 
             Public ReadOnly Property Referencia_pr() As WhereParameter
                 Get
-                    Dim where As WhereParameter = New WhereParameter(ColumnNames.Referencia_pr, Parameters.Referencia_pr, WhereParameter.Operand.Eq)
+                    Dim where As WhereParameter = New WhereParameter(ColumnNames.Referencia_pr, Parameters.Referencia_pr, WhereParameter.Operand.Equal)
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
                     Return where
                 End Get
@@ -1422,7 +1422,7 @@ Public MustInherit Class _PedidosRecebimento
 
             Public ReadOnly Property Modalidade_pr() As WhereParameter
                 Get
-                    Dim where As WhereParameter = New WhereParameter(ColumnNames.Modalidade_pr, Parameters.Modalidade_pr, WhereParameter.Operand.Eq)
+                    Dim where As WhereParameter = New WhereParameter(ColumnNames.Modalidade_pr, Parameters.Modalidade_pr, WhereParameter.Operand.Equal)
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
                     Return where
                 End Get
@@ -1430,7 +1430,7 @@ Public MustInherit Class _PedidosRecebimento
 
             Public ReadOnly Property MaxParcelamento_pr() As WhereParameter
                 Get
-                    Dim where As WhereParameter = New WhereParameter(ColumnNames.MaxParcelamento_pr, Parameters.MaxParcelamento_pr, WhereParameter.Operand.Eq)
+                    Dim where As WhereParameter = New WhereParameter(ColumnNames.MaxParcelamento_pr, Parameters.MaxParcelamento_pr, WhereParameter.Operand.Equal)
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
                     Return where
                 End Get
@@ -1438,7 +1438,7 @@ Public MustInherit Class _PedidosRecebimento
 
             Public ReadOnly Property Adquirente_pr() As WhereParameter
                 Get
-                    Dim where As WhereParameter = New WhereParameter(ColumnNames.Adquirente_pr, Parameters.Adquirente_pr, WhereParameter.Operand.Eq)
+                    Dim where As WhereParameter = New WhereParameter(ColumnNames.Adquirente_pr, Parameters.Adquirente_pr, WhereParameter.Operand.Equal)
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
                     Return where
                 End Get
@@ -1446,7 +1446,7 @@ Public MustInherit Class _PedidosRecebimento
 
             Public ReadOnly Property DataCad_pr() As WhereParameter
                 Get
-                    Dim where As WhereParameter = New WhereParameter(ColumnNames.DataCad_pr, Parameters.DataCad_pr, WhereParameter.Operand.Eq)
+                    Dim where As WhereParameter = New WhereParameter(ColumnNames.DataCad_pr, Parameters.DataCad_pr, WhereParameter.Operand.Equal)
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
                     Return where
                 End Get
@@ -1454,7 +1454,7 @@ Public MustInherit Class _PedidosRecebimento
 
             Public ReadOnly Property UsrCad_pr() As WhereParameter
                 Get
-                    Dim where As WhereParameter = New WhereParameter(ColumnNames.UsrCad_pr, Parameters.UsrCad_pr, WhereParameter.Operand.Eq)
+                    Dim where As WhereParameter = New WhereParameter(ColumnNames.UsrCad_pr, Parameters.UsrCad_pr, WhereParameter.Operand.Equal)
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
                     Return where
                 End Get
@@ -1462,7 +1462,7 @@ Public MustInherit Class _PedidosRecebimento
 
             Public ReadOnly Property DataCancel_pr() As WhereParameter
                 Get
-                    Dim where As WhereParameter = New WhereParameter(ColumnNames.DataCancel_pr, Parameters.DataCancel_pr, WhereParameter.Operand.Eq)
+                    Dim where As WhereParameter = New WhereParameter(ColumnNames.DataCancel_pr, Parameters.DataCancel_pr, WhereParameter.Operand.Equal)
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
                     Return where
                 End Get
@@ -1470,7 +1470,7 @@ Public MustInherit Class _PedidosRecebimento
 
             Public ReadOnly Property UsrCancel_pr() As WhereParameter
                 Get
-                    Dim where As WhereParameter = New WhereParameter(ColumnNames.UsrCancel_pr, Parameters.UsrCancel_pr, WhereParameter.Operand.Eq)
+                    Dim where As WhereParameter = New WhereParameter(ColumnNames.UsrCancel_pr, Parameters.UsrCancel_pr, WhereParameter.Operand.Equal)
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
                     Return where
                 End Get
@@ -1478,7 +1478,7 @@ Public MustInherit Class _PedidosRecebimento
 
             Public ReadOnly Property NumEst_pr() As WhereParameter
                 Get
-                    Dim where As WhereParameter = New WhereParameter(ColumnNames.NumEst_pr, Parameters.NumEst_pr, WhereParameter.Operand.Eq)
+                    Dim where As WhereParameter = New WhereParameter(ColumnNames.NumEst_pr, Parameters.NumEst_pr, WhereParameter.Operand.Equal)
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
                     Return where
                 End Get
@@ -1486,7 +1486,7 @@ Public MustInherit Class _PedidosRecebimento
 
             Public ReadOnly Property ValorDesc_pr() As WhereParameter
                 Get
-                    Dim where As WhereParameter = New WhereParameter(ColumnNames.ValorDesc_pr, Parameters.ValorDesc_pr, WhereParameter.Operand.Eq)
+                    Dim where As WhereParameter = New WhereParameter(ColumnNames.ValorDesc_pr, Parameters.ValorDesc_pr, WhereParameter.Operand.Equal)
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
                     Return where
                 End Get
@@ -1494,7 +1494,7 @@ Public MustInherit Class _PedidosRecebimento
 
             Public ReadOnly Property PartePac_pr() As WhereParameter
                 Get
-                    Dim where As WhereParameter = New WhereParameter(ColumnNames.PartePac_pr, Parameters.PartePac_pr, WhereParameter.Operand.Eq)
+                    Dim where As WhereParameter = New WhereParameter(ColumnNames.PartePac_pr, Parameters.PartePac_pr, WhereParameter.Operand.Equal)
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
                     Return where
                 End Get
@@ -1502,7 +1502,7 @@ Public MustInherit Class _PedidosRecebimento
 
             Public ReadOnly Property Antecipacao_pr() As WhereParameter
                 Get
-                    Dim where As WhereParameter = New WhereParameter(ColumnNames.Antecipacao_pr, Parameters.Antecipacao_pr, WhereParameter.Operand.Eq)
+                    Dim where As WhereParameter = New WhereParameter(ColumnNames.Antecipacao_pr, Parameters.Antecipacao_pr, WhereParameter.Operand.Equal)
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
                     Return where
                 End Get
@@ -1510,7 +1510,7 @@ Public MustInherit Class _PedidosRecebimento
 
             Public ReadOnly Property Origem_pr() As WhereParameter
                 Get
-                    Dim where As WhereParameter = New WhereParameter(ColumnNames.Origem_pr, Parameters.Origem_pr, WhereParameter.Operand.Eq)
+                    Dim where As WhereParameter = New WhereParameter(ColumnNames.Origem_pr, Parameters.Origem_pr, WhereParameter.Operand.Equal)
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
                     Return where
                 End Get
@@ -1518,7 +1518,7 @@ Public MustInherit Class _PedidosRecebimento
 
             Public ReadOnly Property ValorTot_pr() As WhereParameter
                 Get
-                    Dim where As WhereParameter = New WhereParameter(ColumnNames.ValorTot_pr, Parameters.ValorTot_pr, WhereParameter.Operand.Eq)
+                    Dim where As WhereParameter = New WhereParameter(ColumnNames.ValorTot_pr, Parameters.ValorTot_pr, WhereParameter.Operand.Equal)
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
                     Return where
                 End Get
@@ -2473,7 +2473,7 @@ Public MustInherit Class _PedidosRecebimento
                 AddJoinCondition = Me._joinparameter.JoinConditions(ColumnToJoin)
 
             Else
-                AddJoinCondition = New JoinCondition(ColumnToJoin, ColumnParameter, "", WhereParameter.Operand.Eq, False, Nothing, Nothing)
+                AddJoinCondition = New JoinCondition(ColumnToJoin, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
                 Me._joinparameter.AddJoinCondition(AddJoinCondition)
             End If
 
@@ -2774,7 +2774,7 @@ Public MustInherit Class _PedidosRecebimento
                     If _clause.JoinConditions.ContainsKey(ColumnNames.Num_pr) Then
                         Return _clause.JoinConditions(ColumnNames.Num_pr)
                     Else
-                        Dim cj As JoinCondition = New JoinCondition(ColumnNames.Num_pr, Parameters.Num_pr, "", WhereParameter.Operand.Eq, False, Nothing, "PedidosRecebimento")
+                        Dim cj As JoinCondition = New JoinCondition(ColumnNames.Num_pr, Parameters.Num_pr, "", WhereParameter.Operand.Equal, False, Nothing, "PedidosRecebimento")
                         _clause.AddJoinCondition(cj)
                         Return cj
                     End If
@@ -2786,7 +2786,7 @@ Public MustInherit Class _PedidosRecebimento
                     If _clause.JoinConditions.ContainsKey(ColumnNames.Empresa_pr) Then
                         Return _clause.JoinConditions(ColumnNames.Empresa_pr)
                     Else
-                        Dim cj As JoinCondition = New JoinCondition(ColumnNames.Empresa_pr, Parameters.Empresa_pr, "", WhereParameter.Operand.Eq, False, Nothing, "PedidosRecebimento")
+                        Dim cj As JoinCondition = New JoinCondition(ColumnNames.Empresa_pr, Parameters.Empresa_pr, "", WhereParameter.Operand.Equal, False, Nothing, "PedidosRecebimento")
                         _clause.AddJoinCondition(cj)
                         Return cj
                     End If
@@ -2798,7 +2798,7 @@ Public MustInherit Class _PedidosRecebimento
                     If _clause.JoinConditions.ContainsKey(ColumnNames.Obra_pr) Then
                         Return _clause.JoinConditions(ColumnNames.Obra_pr)
                     Else
-                        Dim cj As JoinCondition = New JoinCondition(ColumnNames.Obra_pr, Parameters.Obra_pr, "", WhereParameter.Operand.Eq, False, Nothing, "PedidosRecebimento")
+                        Dim cj As JoinCondition = New JoinCondition(ColumnNames.Obra_pr, Parameters.Obra_pr, "", WhereParameter.Operand.Equal, False, Nothing, "PedidosRecebimento")
                         _clause.AddJoinCondition(cj)
                         Return cj
                     End If
@@ -2810,7 +2810,7 @@ Public MustInherit Class _PedidosRecebimento
                     If _clause.JoinConditions.ContainsKey(ColumnNames.NumVend_pr) Then
                         Return _clause.JoinConditions(ColumnNames.NumVend_pr)
                     Else
-                        Dim cj As JoinCondition = New JoinCondition(ColumnNames.NumVend_pr, Parameters.NumVend_pr, "", WhereParameter.Operand.Eq, False, Nothing, "PedidosRecebimento")
+                        Dim cj As JoinCondition = New JoinCondition(ColumnNames.NumVend_pr, Parameters.NumVend_pr, "", WhereParameter.Operand.Equal, False, Nothing, "PedidosRecebimento")
                         _clause.AddJoinCondition(cj)
                         Return cj
                     End If
@@ -2822,7 +2822,7 @@ Public MustInherit Class _PedidosRecebimento
                     If _clause.JoinConditions.ContainsKey(ColumnNames.NumParc_pr) Then
                         Return _clause.JoinConditions(ColumnNames.NumParc_pr)
                     Else
-                        Dim cj As JoinCondition = New JoinCondition(ColumnNames.NumParc_pr, Parameters.NumParc_pr, "", WhereParameter.Operand.Eq, False, Nothing, "PedidosRecebimento")
+                        Dim cj As JoinCondition = New JoinCondition(ColumnNames.NumParc_pr, Parameters.NumParc_pr, "", WhereParameter.Operand.Equal, False, Nothing, "PedidosRecebimento")
                         _clause.AddJoinCondition(cj)
                         Return cj
                     End If
@@ -2834,7 +2834,7 @@ Public MustInherit Class _PedidosRecebimento
                     If _clause.JoinConditions.ContainsKey(ColumnNames.Tipo_pr) Then
                         Return _clause.JoinConditions(ColumnNames.Tipo_pr)
                     Else
-                        Dim cj As JoinCondition = New JoinCondition(ColumnNames.Tipo_pr, Parameters.Tipo_pr, "", WhereParameter.Operand.Eq, False, Nothing, "PedidosRecebimento")
+                        Dim cj As JoinCondition = New JoinCondition(ColumnNames.Tipo_pr, Parameters.Tipo_pr, "", WhereParameter.Operand.Equal, False, Nothing, "PedidosRecebimento")
                         _clause.AddJoinCondition(cj)
                         Return cj
                     End If
@@ -2846,7 +2846,7 @@ Public MustInherit Class _PedidosRecebimento
                     If _clause.JoinConditions.ContainsKey(ColumnNames.NumParcGer_pr) Then
                         Return _clause.JoinConditions(ColumnNames.NumParcGer_pr)
                     Else
-                        Dim cj As JoinCondition = New JoinCondition(ColumnNames.NumParcGer_pr, Parameters.NumParcGer_pr, "", WhereParameter.Operand.Eq, False, Nothing, "PedidosRecebimento")
+                        Dim cj As JoinCondition = New JoinCondition(ColumnNames.NumParcGer_pr, Parameters.NumParcGer_pr, "", WhereParameter.Operand.Equal, False, Nothing, "PedidosRecebimento")
                         _clause.AddJoinCondition(cj)
                         Return cj
                     End If
@@ -2858,7 +2858,7 @@ Public MustInherit Class _PedidosRecebimento
                     If _clause.JoinConditions.ContainsKey(ColumnNames.DataCalculo_pr) Then
                         Return _clause.JoinConditions(ColumnNames.DataCalculo_pr)
                     Else
-                        Dim cj As JoinCondition = New JoinCondition(ColumnNames.DataCalculo_pr, Parameters.DataCalculo_pr, "", WhereParameter.Operand.Eq, False, Nothing, "PedidosRecebimento")
+                        Dim cj As JoinCondition = New JoinCondition(ColumnNames.DataCalculo_pr, Parameters.DataCalculo_pr, "", WhereParameter.Operand.Equal, False, Nothing, "PedidosRecebimento")
                         _clause.AddJoinCondition(cj)
                         Return cj
                     End If
@@ -2870,7 +2870,7 @@ Public MustInherit Class _PedidosRecebimento
                     If _clause.JoinConditions.ContainsKey(ColumnNames.ValorReajustado_pr) Then
                         Return _clause.JoinConditions(ColumnNames.ValorReajustado_pr)
                     Else
-                        Dim cj As JoinCondition = New JoinCondition(ColumnNames.ValorReajustado_pr, Parameters.ValorReajustado_pr, "", WhereParameter.Operand.Eq, False, Nothing, "PedidosRecebimento")
+                        Dim cj As JoinCondition = New JoinCondition(ColumnNames.ValorReajustado_pr, Parameters.ValorReajustado_pr, "", WhereParameter.Operand.Equal, False, Nothing, "PedidosRecebimento")
                         _clause.AddJoinCondition(cj)
                         Return cj
                     End If
@@ -2882,7 +2882,7 @@ Public MustInherit Class _PedidosRecebimento
                     If _clause.JoinConditions.ContainsKey(ColumnNames.DataVenc_pr) Then
                         Return _clause.JoinConditions(ColumnNames.DataVenc_pr)
                     Else
-                        Dim cj As JoinCondition = New JoinCondition(ColumnNames.DataVenc_pr, Parameters.DataVenc_pr, "", WhereParameter.Operand.Eq, False, Nothing, "PedidosRecebimento")
+                        Dim cj As JoinCondition = New JoinCondition(ColumnNames.DataVenc_pr, Parameters.DataVenc_pr, "", WhereParameter.Operand.Equal, False, Nothing, "PedidosRecebimento")
                         _clause.AddJoinCondition(cj)
                         Return cj
                     End If
@@ -2894,7 +2894,7 @@ Public MustInherit Class _PedidosRecebimento
                     If _clause.JoinConditions.ContainsKey(ColumnNames.NumPedido_pr) Then
                         Return _clause.JoinConditions(ColumnNames.NumPedido_pr)
                     Else
-                        Dim cj As JoinCondition = New JoinCondition(ColumnNames.NumPedido_pr, Parameters.NumPedido_pr, "", WhereParameter.Operand.Eq, False, Nothing, "PedidosRecebimento")
+                        Dim cj As JoinCondition = New JoinCondition(ColumnNames.NumPedido_pr, Parameters.NumPedido_pr, "", WhereParameter.Operand.Equal, False, Nothing, "PedidosRecebimento")
                         _clause.AddJoinCondition(cj)
                         Return cj
                     End If
@@ -2906,7 +2906,7 @@ Public MustInherit Class _PedidosRecebimento
                     If _clause.JoinConditions.ContainsKey(ColumnNames.Status_pr) Then
                         Return _clause.JoinConditions(ColumnNames.Status_pr)
                     Else
-                        Dim cj As JoinCondition = New JoinCondition(ColumnNames.Status_pr, Parameters.Status_pr, "", WhereParameter.Operand.Eq, False, Nothing, "PedidosRecebimento")
+                        Dim cj As JoinCondition = New JoinCondition(ColumnNames.Status_pr, Parameters.Status_pr, "", WhereParameter.Operand.Equal, False, Nothing, "PedidosRecebimento")
                         _clause.AddJoinCondition(cj)
                         Return cj
                     End If
@@ -2918,7 +2918,7 @@ Public MustInherit Class _PedidosRecebimento
                     If _clause.JoinConditions.ContainsKey(ColumnNames.NumProduto_pr) Then
                         Return _clause.JoinConditions(ColumnNames.NumProduto_pr)
                     Else
-                        Dim cj As JoinCondition = New JoinCondition(ColumnNames.NumProduto_pr, Parameters.NumProduto_pr, "", WhereParameter.Operand.Eq, False, Nothing, "PedidosRecebimento")
+                        Dim cj As JoinCondition = New JoinCondition(ColumnNames.NumProduto_pr, Parameters.NumProduto_pr, "", WhereParameter.Operand.Equal, False, Nothing, "PedidosRecebimento")
                         _clause.AddJoinCondition(cj)
                         Return cj
                     End If
@@ -2930,7 +2930,7 @@ Public MustInherit Class _PedidosRecebimento
                     If _clause.JoinConditions.ContainsKey(ColumnNames.Referencia_pr) Then
                         Return _clause.JoinConditions(ColumnNames.Referencia_pr)
                     Else
-                        Dim cj As JoinCondition = New JoinCondition(ColumnNames.Referencia_pr, Parameters.Referencia_pr, "", WhereParameter.Operand.Eq, False, Nothing, "PedidosRecebimento")
+                        Dim cj As JoinCondition = New JoinCondition(ColumnNames.Referencia_pr, Parameters.Referencia_pr, "", WhereParameter.Operand.Equal, False, Nothing, "PedidosRecebimento")
                         _clause.AddJoinCondition(cj)
                         Return cj
                     End If
@@ -2942,7 +2942,7 @@ Public MustInherit Class _PedidosRecebimento
                     If _clause.JoinConditions.ContainsKey(ColumnNames.Modalidade_pr) Then
                         Return _clause.JoinConditions(ColumnNames.Modalidade_pr)
                     Else
-                        Dim cj As JoinCondition = New JoinCondition(ColumnNames.Modalidade_pr, Parameters.Modalidade_pr, "", WhereParameter.Operand.Eq, False, Nothing, "PedidosRecebimento")
+                        Dim cj As JoinCondition = New JoinCondition(ColumnNames.Modalidade_pr, Parameters.Modalidade_pr, "", WhereParameter.Operand.Equal, False, Nothing, "PedidosRecebimento")
                         _clause.AddJoinCondition(cj)
                         Return cj
                     End If
@@ -2954,7 +2954,7 @@ Public MustInherit Class _PedidosRecebimento
                     If _clause.JoinConditions.ContainsKey(ColumnNames.MaxParcelamento_pr) Then
                         Return _clause.JoinConditions(ColumnNames.MaxParcelamento_pr)
                     Else
-                        Dim cj As JoinCondition = New JoinCondition(ColumnNames.MaxParcelamento_pr, Parameters.MaxParcelamento_pr, "", WhereParameter.Operand.Eq, False, Nothing, "PedidosRecebimento")
+                        Dim cj As JoinCondition = New JoinCondition(ColumnNames.MaxParcelamento_pr, Parameters.MaxParcelamento_pr, "", WhereParameter.Operand.Equal, False, Nothing, "PedidosRecebimento")
                         _clause.AddJoinCondition(cj)
                         Return cj
                     End If
@@ -2966,7 +2966,7 @@ Public MustInherit Class _PedidosRecebimento
                     If _clause.JoinConditions.ContainsKey(ColumnNames.Adquirente_pr) Then
                         Return _clause.JoinConditions(ColumnNames.Adquirente_pr)
                     Else
-                        Dim cj As JoinCondition = New JoinCondition(ColumnNames.Adquirente_pr, Parameters.Adquirente_pr, "", WhereParameter.Operand.Eq, False, Nothing, "PedidosRecebimento")
+                        Dim cj As JoinCondition = New JoinCondition(ColumnNames.Adquirente_pr, Parameters.Adquirente_pr, "", WhereParameter.Operand.Equal, False, Nothing, "PedidosRecebimento")
                         _clause.AddJoinCondition(cj)
                         Return cj
                     End If
@@ -2978,7 +2978,7 @@ Public MustInherit Class _PedidosRecebimento
                     If _clause.JoinConditions.ContainsKey(ColumnNames.DataCad_pr) Then
                         Return _clause.JoinConditions(ColumnNames.DataCad_pr)
                     Else
-                        Dim cj As JoinCondition = New JoinCondition(ColumnNames.DataCad_pr, Parameters.DataCad_pr, "", WhereParameter.Operand.Eq, False, Nothing, "PedidosRecebimento")
+                        Dim cj As JoinCondition = New JoinCondition(ColumnNames.DataCad_pr, Parameters.DataCad_pr, "", WhereParameter.Operand.Equal, False, Nothing, "PedidosRecebimento")
                         _clause.AddJoinCondition(cj)
                         Return cj
                     End If
@@ -2990,7 +2990,7 @@ Public MustInherit Class _PedidosRecebimento
                     If _clause.JoinConditions.ContainsKey(ColumnNames.UsrCad_pr) Then
                         Return _clause.JoinConditions(ColumnNames.UsrCad_pr)
                     Else
-                        Dim cj As JoinCondition = New JoinCondition(ColumnNames.UsrCad_pr, Parameters.UsrCad_pr, "", WhereParameter.Operand.Eq, False, Nothing, "PedidosRecebimento")
+                        Dim cj As JoinCondition = New JoinCondition(ColumnNames.UsrCad_pr, Parameters.UsrCad_pr, "", WhereParameter.Operand.Equal, False, Nothing, "PedidosRecebimento")
                         _clause.AddJoinCondition(cj)
                         Return cj
                     End If
@@ -3002,7 +3002,7 @@ Public MustInherit Class _PedidosRecebimento
                     If _clause.JoinConditions.ContainsKey(ColumnNames.DataCancel_pr) Then
                         Return _clause.JoinConditions(ColumnNames.DataCancel_pr)
                     Else
-                        Dim cj As JoinCondition = New JoinCondition(ColumnNames.DataCancel_pr, Parameters.DataCancel_pr, "", WhereParameter.Operand.Eq, False, Nothing, "PedidosRecebimento")
+                        Dim cj As JoinCondition = New JoinCondition(ColumnNames.DataCancel_pr, Parameters.DataCancel_pr, "", WhereParameter.Operand.Equal, False, Nothing, "PedidosRecebimento")
                         _clause.AddJoinCondition(cj)
                         Return cj
                     End If
@@ -3014,7 +3014,7 @@ Public MustInherit Class _PedidosRecebimento
                     If _clause.JoinConditions.ContainsKey(ColumnNames.UsrCancel_pr) Then
                         Return _clause.JoinConditions(ColumnNames.UsrCancel_pr)
                     Else
-                        Dim cj As JoinCondition = New JoinCondition(ColumnNames.UsrCancel_pr, Parameters.UsrCancel_pr, "", WhereParameter.Operand.Eq, False, Nothing, "PedidosRecebimento")
+                        Dim cj As JoinCondition = New JoinCondition(ColumnNames.UsrCancel_pr, Parameters.UsrCancel_pr, "", WhereParameter.Operand.Equal, False, Nothing, "PedidosRecebimento")
                         _clause.AddJoinCondition(cj)
                         Return cj
                     End If
@@ -3026,7 +3026,7 @@ Public MustInherit Class _PedidosRecebimento
                     If _clause.JoinConditions.ContainsKey(ColumnNames.NumEst_pr) Then
                         Return _clause.JoinConditions(ColumnNames.NumEst_pr)
                     Else
-                        Dim cj As JoinCondition = New JoinCondition(ColumnNames.NumEst_pr, Parameters.NumEst_pr, "", WhereParameter.Operand.Eq, False, Nothing, "PedidosRecebimento")
+                        Dim cj As JoinCondition = New JoinCondition(ColumnNames.NumEst_pr, Parameters.NumEst_pr, "", WhereParameter.Operand.Equal, False, Nothing, "PedidosRecebimento")
                         _clause.AddJoinCondition(cj)
                         Return cj
                     End If
@@ -3038,7 +3038,7 @@ Public MustInherit Class _PedidosRecebimento
                     If _clause.JoinConditions.ContainsKey(ColumnNames.ValorDesc_pr) Then
                         Return _clause.JoinConditions(ColumnNames.ValorDesc_pr)
                     Else
-                        Dim cj As JoinCondition = New JoinCondition(ColumnNames.ValorDesc_pr, Parameters.ValorDesc_pr, "", WhereParameter.Operand.Eq, False, Nothing, "PedidosRecebimento")
+                        Dim cj As JoinCondition = New JoinCondition(ColumnNames.ValorDesc_pr, Parameters.ValorDesc_pr, "", WhereParameter.Operand.Equal, False, Nothing, "PedidosRecebimento")
                         _clause.AddJoinCondition(cj)
                         Return cj
                     End If
@@ -3050,7 +3050,7 @@ Public MustInherit Class _PedidosRecebimento
                     If _clause.JoinConditions.ContainsKey(ColumnNames.PartePac_pr) Then
                         Return _clause.JoinConditions(ColumnNames.PartePac_pr)
                     Else
-                        Dim cj As JoinCondition = New JoinCondition(ColumnNames.PartePac_pr, Parameters.PartePac_pr, "", WhereParameter.Operand.Eq, False, Nothing, "PedidosRecebimento")
+                        Dim cj As JoinCondition = New JoinCondition(ColumnNames.PartePac_pr, Parameters.PartePac_pr, "", WhereParameter.Operand.Equal, False, Nothing, "PedidosRecebimento")
                         _clause.AddJoinCondition(cj)
                         Return cj
                     End If
@@ -3062,7 +3062,7 @@ Public MustInherit Class _PedidosRecebimento
                     If _clause.JoinConditions.ContainsKey(ColumnNames.Antecipacao_pr) Then
                         Return _clause.JoinConditions(ColumnNames.Antecipacao_pr)
                     Else
-                        Dim cj As JoinCondition = New JoinCondition(ColumnNames.Antecipacao_pr, Parameters.Antecipacao_pr, "", WhereParameter.Operand.Eq, False, Nothing, "PedidosRecebimento")
+                        Dim cj As JoinCondition = New JoinCondition(ColumnNames.Antecipacao_pr, Parameters.Antecipacao_pr, "", WhereParameter.Operand.Equal, False, Nothing, "PedidosRecebimento")
                         _clause.AddJoinCondition(cj)
                         Return cj
                     End If
@@ -3074,7 +3074,7 @@ Public MustInherit Class _PedidosRecebimento
                     If _clause.JoinConditions.ContainsKey(ColumnNames.Origem_pr) Then
                         Return _clause.JoinConditions(ColumnNames.Origem_pr)
                     Else
-                        Dim cj As JoinCondition = New JoinCondition(ColumnNames.Origem_pr, Parameters.Origem_pr, "", WhereParameter.Operand.Eq, False, Nothing, "PedidosRecebimento")
+                        Dim cj As JoinCondition = New JoinCondition(ColumnNames.Origem_pr, Parameters.Origem_pr, "", WhereParameter.Operand.Equal, False, Nothing, "PedidosRecebimento")
                         _clause.AddJoinCondition(cj)
                         Return cj
                     End If
@@ -3086,7 +3086,7 @@ Public MustInherit Class _PedidosRecebimento
                     If _clause.JoinConditions.ContainsKey(ColumnNames.ValorTot_pr) Then
                         Return _clause.JoinConditions(ColumnNames.ValorTot_pr)
                     Else
-                        Dim cj As JoinCondition = New JoinCondition(ColumnNames.ValorTot_pr, Parameters.ValorTot_pr, "", WhereParameter.Operand.Eq, False, Nothing, "PedidosRecebimento")
+                        Dim cj As JoinCondition = New JoinCondition(ColumnNames.ValorTot_pr, Parameters.ValorTot_pr, "", WhereParameter.Operand.Equal, False, Nothing, "PedidosRecebimento")
                         _clause.AddJoinCondition(cj)
                         Return cj
                     End If

@@ -493,11 +493,10 @@ Public MustInherit Class _PesBanco
 
 #Region "Access to ComClass"
     ''' <summary>
-    ''' COM-visible copy of the column names. ClassInterfaceType.None leaves the interface to
-    ''' ComClass. The public parameterless constructor below is needed for COM clients to create
+    ''' COM-visible copy of the column names; ComClass builds its interface. The public
+    ''' parameterless constructor below is needed for COM clients to create
     ''' it.
     ''' </summary>
-    <ClassInterface(ClassInterfaceType.None)> _
     <ComClass()> _
     Public Class PesBancoColumnNames
 

@@ -384,7 +384,6 @@ Public MustInherit Class _PessoaServicoFiscal
 
 	Private ajd As PessoaServicoFiscalColumnNames
 
-	<System.Runtime.InteropServices.ClassInterface(System.Runtime.InteropServices.ClassInterfaceType.None)>   _
 	<ComClass()>   _
 	Public Class PessoaServicoFiscalColumnNames
         Public ReadOnly Property NumCsf_psf() As String

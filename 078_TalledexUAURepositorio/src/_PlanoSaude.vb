@@ -53,7 +53,7 @@ Public MustInherit Class _PlanoSaude
             ''' </summary>
             Public ReadOnly Property Cod_pls() As WhereParameter
                 Get
-                    Dim where As WhereParameter = New WhereParameter(ColumnNames.Cod_pls, Parameters.Cod_pls, WhereParameter.Operand.Nada)
+                    Dim where As WhereParameter = New WhereParameter(ColumnNames.Cod_pls, Parameters.Cod_pls, WhereParameter.Operand.Equal)
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
                     Return where
                 End Get
@@ -61,7 +61,7 @@ Public MustInherit Class _PlanoSaude
 
             Public ReadOnly Property CodPes_pls() As WhereParameter
                 Get
-                    Dim where As WhereParameter = New WhereParameter(ColumnNames.CodPes_pls, Parameters.CodPes_pls, WhereParameter.Operand.Nada)
+                    Dim where As WhereParameter = New WhereParameter(ColumnNames.CodPes_pls, Parameters.CodPes_pls, WhereParameter.Operand.Equal)
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
                     Return where
                 End Get
@@ -69,7 +69,7 @@ Public MustInherit Class _PlanoSaude
 
             Public ReadOnly Property Descricao_pls() As WhereParameter
                 Get
-                    Dim where As WhereParameter = New WhereParameter(ColumnNames.Descricao_pls, Parameters.Descricao_pls, WhereParameter.Operand.Nada)
+                    Dim where As WhereParameter = New WhereParameter(ColumnNames.Descricao_pls, Parameters.Descricao_pls, WhereParameter.Operand.Equal)
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
                     Return where
                 End Get
@@ -77,7 +77,7 @@ Public MustInherit Class _PlanoSaude
 
             Public ReadOnly Property DataAlt_pls() As WhereParameter
                 Get
-                    Dim where As WhereParameter = New WhereParameter(ColumnNames.DataAlt_pls, Parameters.DataAlt_pls, WhereParameter.Operand.Nada)
+                    Dim where As WhereParameter = New WhereParameter(ColumnNames.DataAlt_pls, Parameters.DataAlt_pls, WhereParameter.Operand.Equal)
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
                     Return where
                 End Get
@@ -85,7 +85,7 @@ Public MustInherit Class _PlanoSaude
 
             Public ReadOnly Property UsrAlt_pls() As WhereParameter
                 Get
-                    Dim where As WhereParameter = New WhereParameter(ColumnNames.UsrAlt_pls, Parameters.UsrAlt_pls, WhereParameter.Operand.Nada)
+                    Dim where As WhereParameter = New WhereParameter(ColumnNames.UsrAlt_pls, Parameters.UsrAlt_pls, WhereParameter.Operand.Equal)
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
                     Return where
                 End Get
@@ -93,7 +93,7 @@ Public MustInherit Class _PlanoSaude
 
             Public ReadOnly Property Anexo_pls() As WhereParameter
                 Get
-                    Dim where As WhereParameter = New WhereParameter(ColumnNames.Anexo_pls, Parameters.Anexo_pls, WhereParameter.Operand.Nada)
+                    Dim where As WhereParameter = New WhereParameter(ColumnNames.Anexo_pls, Parameters.Anexo_pls, WhereParameter.Operand.Equal)
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
                     Return where
                 End Get
@@ -101,7 +101,7 @@ Public MustInherit Class _PlanoSaude
 
             Public ReadOnly Property DataInicio_pls() As WhereParameter
                 Get
-                    Dim where As WhereParameter = New WhereParameter(ColumnNames.DataInicio_pls, Parameters.DataInicio_pls, WhereParameter.Operand.Nada)
+                    Dim where As WhereParameter = New WhereParameter(ColumnNames.DataInicio_pls, Parameters.DataInicio_pls, WhereParameter.Operand.Equal)
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
                     Return where
                 End Get
@@ -109,7 +109,7 @@ Public MustInherit Class _PlanoSaude
 
             Public ReadOnly Property DataTermino_pls() As WhereParameter
                 Get
-                    Dim where As WhereParameter = New WhereParameter(ColumnNames.DataTermino_pls, Parameters.DataTermino_pls, WhereParameter.Operand.Nada)
+                    Dim where As WhereParameter = New WhereParameter(ColumnNames.DataTermino_pls, Parameters.DataTermino_pls, WhereParameter.Operand.Equal)
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
                     Return where
                 End Get
@@ -117,7 +117,7 @@ Public MustInherit Class _PlanoSaude
 
             Public ReadOnly Property CalcFerias_pls() As WhereParameter
                 Get
-                    Dim where As WhereParameter = New WhereParameter(ColumnNames.CalcFerias_pls, Parameters.CalcFerias_pls, WhereParameter.Operand.Nada)
+                    Dim where As WhereParameter = New WhereParameter(ColumnNames.CalcFerias_pls, Parameters.CalcFerias_pls, WhereParameter.Operand.Equal)
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
                     Return where
                 End Get
@@ -546,7 +546,7 @@ Public MustInherit Class _PlanoSaude
             Else
                 ' Unlike the tear-off properties, this path passes Nothing as the last
                 ' constructor argument rather than "PlanoSaude".
-                Param = New JoinCondition(ColumnName, ColumnParameter, "", WhereParameter.Operand.Nada, False, Nothing, Nothing)
+                Param = New JoinCondition(ColumnName, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
                 _joinparameter.AddJoinCondition(Param)
             End If
 
@@ -572,7 +572,7 @@ Public MustInherit Class _PlanoSaude
                     If _clause.JoinConditions.ContainsKey(ColumnNames.Cod_pls) Then
                         Param = _clause.JoinConditions(ColumnNames.Cod_pls)
                     Else
-                        Param = New JoinCondition(ColumnNames.Cod_pls, Parameters.Cod_pls, "", WhereParameter.Operand.Nada, False, Nothing, "PlanoSaude")
+                        Param = New JoinCondition(ColumnNames.Cod_pls, Parameters.Cod_pls, "", WhereParameter.Operand.Equal, False, Nothing, "PlanoSaude")
                         _clause.AddJoinCondition(Param)
                     End If
 
@@ -587,7 +587,7 @@ Public MustInherit Class _PlanoSaude
                     If _clause.JoinConditions.ContainsKey(ColumnNames.CodPes_pls) Then
                         Param = _clause.JoinConditions(ColumnNames.CodPes_pls)
                     Else
-                        Param = New JoinCondition(ColumnNames.CodPes_pls, Parameters.CodPes_pls, "", WhereParameter.Operand.Nada, False, Nothing, "PlanoSaude")
+                        Param = New JoinCondition(ColumnNames.CodPes_pls, Parameters.CodPes_pls, "", WhereParameter.Operand.Equal, False, Nothing, "PlanoSaude")
                         _clause.AddJoinCondition(Param)
                     End If
 
@@ -602,7 +602,7 @@ Public MustInherit Class _PlanoSaude
                     If _clause.JoinConditions.ContainsKey(ColumnNames.Descricao_pls) Then
                         Param = _clause.JoinConditions(ColumnNames.Descricao_pls)
                     Else
-                        Param = New JoinCondition(ColumnNames.Descricao_pls, Parameters.Descricao_pls, "", WhereParameter.Operand.Nada, False, Nothing, "PlanoSaude")
+                        Param = New JoinCondition(ColumnNames.Descricao_pls, Parameters.Descricao_pls, "", WhereParameter.Operand.Equal, False, Nothing, "PlanoSaude")
                         _clause.AddJoinCondition(Param)
                     End If
 
@@ -617,7 +617,7 @@ Public MustInherit Class _PlanoSaude
                     If _clause.JoinConditions.ContainsKey(ColumnNames.DataAlt_pls) Then
                         Param = _clause.JoinConditions(ColumnNames.DataAlt_pls)
                     Else
-                        Param = New JoinCondition(ColumnNames.DataAlt_pls, Parameters.DataAlt_pls, "", WhereParameter.Operand.Nada, False, Nothing, "PlanoSaude")
+                        Param = New JoinCondition(ColumnNames.DataAlt_pls, Parameters.DataAlt_pls, "", WhereParameter.Operand.Equal, False, Nothing, "PlanoSaude")
                         _clause.AddJoinCondition(Param)
                     End If
 
@@ -632,7 +632,7 @@ Public MustInherit Class _PlanoSaude
                     If _clause.JoinConditions.ContainsKey(ColumnNames.UsrAlt_pls) Then
                         Param = _clause.JoinConditions(ColumnNames.UsrAlt_pls)
                     Else
-                        Param = New JoinCondition(ColumnNames.UsrAlt_pls, Parameters.UsrAlt_pls, "", WhereParameter.Operand.Nada, False, Nothing, "PlanoSaude")
+                        Param = New JoinCondition(ColumnNames.UsrAlt_pls, Parameters.UsrAlt_pls, "", WhereParameter.Operand.Equal, False, Nothing, "PlanoSaude")
                         _clause.AddJoinCondition(Param)
                     End If
 
@@ -647,7 +647,7 @@ Public MustInherit Class _PlanoSaude
                     If _clause.JoinConditions.ContainsKey(ColumnNames.Anexo_pls) Then
                         Param = _clause.JoinConditions(ColumnNames.Anexo_pls)
                     Else
-                        Param = New JoinCondition(ColumnNames.Anexo_pls, Parameters.Anexo_pls, "", WhereParameter.Operand.Nada, False, Nothing, "PlanoSaude")
+                        Param = New JoinCondition(ColumnNames.Anexo_pls, Parameters.Anexo_pls, "", WhereParameter.Operand.Equal, False, Nothing, "PlanoSaude")
                         _clause.AddJoinCondition(Param)
                     End If
 
@@ -662,7 +662,7 @@ Public MustInherit Class _PlanoSaude
                     If _clause.JoinConditions.ContainsKey(ColumnNames.DataInicio_pls) Then
                         Param = _clause.JoinConditions(ColumnNames.DataInicio_pls)
                     Else
-                        Param = New JoinCondition(ColumnNames.DataInicio_pls, Parameters.DataInicio_pls, "", WhereParameter.Operand.Nada, False, Nothing, "PlanoSaude")
+                        Param = New JoinCondition(ColumnNames.DataInicio_pls, Parameters.DataInicio_pls, "", WhereParameter.Operand.Equal, False, Nothing, "PlanoSaude")
                         _clause.AddJoinCondition(Param)
                     End If
 
@@ -677,7 +677,7 @@ Public MustInherit Class _PlanoSaude
                     If _clause.JoinConditions.ContainsKey(ColumnNames.DataTermino_pls) Then
                         Param = _clause.JoinConditions(ColumnNames.DataTermino_pls)
                     Else
-                        Param = New JoinCondition(ColumnNames.DataTermino_pls, Parameters.DataTermino_pls, "", WhereParameter.Operand.Nada, False, Nothing, "PlanoSaude")
+                        Param = New JoinCondition(ColumnNames.DataTermino_pls, Parameters.DataTermino_pls, "", WhereParameter.Operand.Equal, False, Nothing, "PlanoSaude")
                         _clause.AddJoinCondition(Param)
                     End If
 
@@ -692,7 +692,7 @@ Public MustInherit Class _PlanoSaude
                     If _clause.JoinConditions.ContainsKey(ColumnNames.CalcFerias_pls) Then
                         Param = _clause.JoinConditions(ColumnNames.CalcFerias_pls)
                     Else
-                        Param = New JoinCondition(ColumnNames.CalcFerias_pls, Parameters.CalcFerias_pls, "", WhereParameter.Operand.Nada, False, Nothing, "PlanoSaude")
+                        Param = New JoinCondition(ColumnNames.CalcFerias_pls, Parameters.CalcFerias_pls, "", WhereParameter.Operand.Equal, False, Nothing, "PlanoSaude")
                         _clause.AddJoinCondition(Param)
                     End If
 

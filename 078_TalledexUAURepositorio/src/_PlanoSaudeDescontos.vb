@@ -291,7 +291,7 @@ Public MustInherit Class _PlanoSaudeDescontos
                 Get
                     ' The filter is registered against the entity's QuerySource and starts with
                     ' the EqualTo operand.
-                    Dim where As WhereParameter = New WhereParameter("CodPlano_psd", PlanoSaudeDescontos.Parameters.CodPlano_psd, WhereParameter.Operand.EqualTo)
+                    Dim where As WhereParameter = New WhereParameter("CodPlano_psd", PlanoSaudeDescontos.Parameters.CodPlano_psd, WhereParameter.Operand.Equal)
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
                     Return where
                 End Get
@@ -299,7 +299,7 @@ Public MustInherit Class _PlanoSaudeDescontos
 
             Public ReadOnly Property CodTab_psd() As WhereParameter
                 Get
-                    Dim where As WhereParameter = New WhereParameter("CodTab_psd", PlanoSaudeDescontos.Parameters.CodTab_psd, WhereParameter.Operand.EqualTo)
+                    Dim where As WhereParameter = New WhereParameter("CodTab_psd", PlanoSaudeDescontos.Parameters.CodTab_psd, WhereParameter.Operand.Equal)
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
                     Return where
                 End Get
@@ -307,7 +307,7 @@ Public MustInherit Class _PlanoSaudeDescontos
 
             Public ReadOnly Property CodBen_psd() As WhereParameter
                 Get
-                    Dim where As WhereParameter = New WhereParameter("CodBen_psd", PlanoSaudeDescontos.Parameters.CodBen_psd, WhereParameter.Operand.EqualTo)
+                    Dim where As WhereParameter = New WhereParameter("CodBen_psd", PlanoSaudeDescontos.Parameters.CodBen_psd, WhereParameter.Operand.Equal)
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
                     Return where
                 End Get
@@ -315,7 +315,7 @@ Public MustInherit Class _PlanoSaudeDescontos
 
             Public ReadOnly Property MesFolha_psd() As WhereParameter
                 Get
-                    Dim where As WhereParameter = New WhereParameter("MesFolha_psd", PlanoSaudeDescontos.Parameters.MesFolha_psd, WhereParameter.Operand.EqualTo)
+                    Dim where As WhereParameter = New WhereParameter("MesFolha_psd", PlanoSaudeDescontos.Parameters.MesFolha_psd, WhereParameter.Operand.Equal)
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
                     Return where
                 End Get
@@ -323,7 +323,7 @@ Public MustInherit Class _PlanoSaudeDescontos
 
             Public ReadOnly Property Valor_psd() As WhereParameter
                 Get
-                    Dim where As WhereParameter = New WhereParameter("Valor_psd", PlanoSaudeDescontos.Parameters.Valor_psd, WhereParameter.Operand.EqualTo)
+                    Dim where As WhereParameter = New WhereParameter("Valor_psd", PlanoSaudeDescontos.Parameters.Valor_psd, WhereParameter.Operand.Equal)
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
                     Return where
                 End Get
@@ -331,7 +331,7 @@ Public MustInherit Class _PlanoSaudeDescontos
 
             Public ReadOnly Property Tipo_psd() As WhereParameter
                 Get
-                    Dim where As WhereParameter = New WhereParameter("Tipo_psd", PlanoSaudeDescontos.Parameters.Tipo_psd, WhereParameter.Operand.EqualTo)
+                    Dim where As WhereParameter = New WhereParameter("Tipo_psd", PlanoSaudeDescontos.Parameters.Tipo_psd, WhereParameter.Operand.Equal)
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
                     Return where
                 End Get
@@ -339,7 +339,7 @@ Public MustInherit Class _PlanoSaudeDescontos
 
             Public ReadOnly Property UsrCad_psd() As WhereParameter
                 Get
-                    Dim where As WhereParameter = New WhereParameter("UsrCad_psd", PlanoSaudeDescontos.Parameters.UsrCad_psd, WhereParameter.Operand.EqualTo)
+                    Dim where As WhereParameter = New WhereParameter("UsrCad_psd", PlanoSaudeDescontos.Parameters.UsrCad_psd, WhereParameter.Operand.Equal)
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
                     Return where
                 End Get
@@ -347,7 +347,7 @@ Public MustInherit Class _PlanoSaudeDescontos
 
             Public ReadOnly Property Data_Cad_psd() As WhereParameter
                 Get
-                    Dim where As WhereParameter = New WhereParameter("Data_Cad_psd", PlanoSaudeDescontos.Parameters.Data_Cad_psd, WhereParameter.Operand.EqualTo)
+                    Dim where As WhereParameter = New WhereParameter("Data_Cad_psd", PlanoSaudeDescontos.Parameters.Data_Cad_psd, WhereParameter.Operand.Equal)
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
                     Return where
                 End Get
@@ -355,7 +355,7 @@ Public MustInherit Class _PlanoSaudeDescontos
 
             Public ReadOnly Property Observacao_psd() As WhereParameter
                 Get
-                    Dim where As WhereParameter = New WhereParameter("Observacao_psd", PlanoSaudeDescontos.Parameters.Observacao_psd, WhereParameter.Operand.EqualTo)
+                    Dim where As WhereParameter = New WhereParameter("Observacao_psd", PlanoSaudeDescontos.Parameters.Observacao_psd, WhereParameter.Operand.Equal)
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
                     Return where
                 End Get
@@ -363,7 +363,7 @@ Public MustInherit Class _PlanoSaudeDescontos
 
             Public ReadOnly Property CodProvDesc_psd() As WhereParameter
                 Get
-                    Dim where As WhereParameter = New WhereParameter("CodProvDesc_psd", PlanoSaudeDescontos.Parameters.CodProvDesc_psd, WhereParameter.Operand.EqualTo)
+                    Dim where As WhereParameter = New WhereParameter("CodProvDesc_psd", PlanoSaudeDescontos.Parameters.CodProvDesc_psd, WhereParameter.Operand.Equal)
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
                     Return where
                 End Get
@@ -371,7 +371,7 @@ Public MustInherit Class _PlanoSaudeDescontos
 
             Public ReadOnly Property Dirf_psd() As WhereParameter
                 Get
-                    Dim where As WhereParameter = New WhereParameter("Dirf_psd", PlanoSaudeDescontos.Parameters.Dirf_psd, WhereParameter.Operand.EqualTo)
+                    Dim where As WhereParameter = New WhereParameter("Dirf_psd", PlanoSaudeDescontos.Parameters.Dirf_psd, WhereParameter.Operand.Equal)
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
                     Return where
                 End Get
@@ -379,7 +379,7 @@ Public MustInherit Class _PlanoSaudeDescontos
 
             Public ReadOnly Property DataAlt_psd() As WhereParameter
                 Get
-                    Dim where As WhereParameter = New WhereParameter("DataAlt_psd", PlanoSaudeDescontos.Parameters.DataAlt_psd, WhereParameter.Operand.EqualTo)
+                    Dim where As WhereParameter = New WhereParameter("DataAlt_psd", PlanoSaudeDescontos.Parameters.DataAlt_psd, WhereParameter.Operand.Equal)
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
                     Return where
                 End Get
@@ -387,7 +387,7 @@ Public MustInherit Class _PlanoSaudeDescontos
 
             Public ReadOnly Property UsrAlt_psd() As WhereParameter
                 Get
-                    Dim where As WhereParameter = New WhereParameter("UsrAlt_psd", PlanoSaudeDescontos.Parameters.UsrAlt_psd, WhereParameter.Operand.EqualTo)
+                    Dim where As WhereParameter = New WhereParameter("UsrAlt_psd", PlanoSaudeDescontos.Parameters.UsrAlt_psd, WhereParameter.Operand.Equal)
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
                     Return where
                 End Get
@@ -395,7 +395,7 @@ Public MustInherit Class _PlanoSaudeDescontos
 
             Public ReadOnly Property MesReferencia_psd() As WhereParameter
                 Get
-                    Dim where As WhereParameter = New WhereParameter("MesReferencia_psd", PlanoSaudeDescontos.Parameters.MesReferencia_psd, WhereParameter.Operand.EqualTo)
+                    Dim where As WhereParameter = New WhereParameter("MesReferencia_psd", PlanoSaudeDescontos.Parameters.MesReferencia_psd, WhereParameter.Operand.Equal)
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
                     Return where
                 End Get
@@ -403,7 +403,7 @@ Public MustInherit Class _PlanoSaudeDescontos
 
             Public ReadOnly Property CodEmp_psd() As WhereParameter
                 Get
-                    Dim where As WhereParameter = New WhereParameter("CodEmp_psd", PlanoSaudeDescontos.Parameters.CodEmp_psd, WhereParameter.Operand.EqualTo)
+                    Dim where As WhereParameter = New WhereParameter("CodEmp_psd", PlanoSaudeDescontos.Parameters.CodEmp_psd, WhereParameter.Operand.Equal)
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
                     Return where
                 End Get
@@ -411,7 +411,7 @@ Public MustInherit Class _PlanoSaudeDescontos
 
             Public ReadOnly Property LocalCalculo_psd() As WhereParameter
                 Get
-                    Dim where As WhereParameter = New WhereParameter("LocalCalculo_psd", PlanoSaudeDescontos.Parameters.LocalCalculo_psd, WhereParameter.Operand.EqualTo)
+                    Dim where As WhereParameter = New WhereParameter("LocalCalculo_psd", PlanoSaudeDescontos.Parameters.LocalCalculo_psd, WhereParameter.Operand.Equal)
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
                     Return where
                 End Get
@@ -419,7 +419,7 @@ Public MustInherit Class _PlanoSaudeDescontos
 
             Public ReadOnly Property NumPsf_psd() As WhereParameter
                 Get
-                    Dim where As WhereParameter = New WhereParameter("NumPsf_psd", PlanoSaudeDescontos.Parameters.NumPsf_psd, WhereParameter.Operand.EqualTo)
+                    Dim where As WhereParameter = New WhereParameter("NumPsf_psd", PlanoSaudeDescontos.Parameters.NumPsf_psd, WhereParameter.Operand.Equal)
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
                     Return where
                 End Get
@@ -427,7 +427,7 @@ Public MustInherit Class _PlanoSaudeDescontos
 
             Public ReadOnly Property Numero_psd() As WhereParameter
                 Get
-                    Dim where As WhereParameter = New WhereParameter("Numero_psd", PlanoSaudeDescontos.Parameters.Numero_psd, WhereParameter.Operand.EqualTo)
+                    Dim where As WhereParameter = New WhereParameter("Numero_psd", PlanoSaudeDescontos.Parameters.Numero_psd, WhereParameter.Operand.Equal)
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
                     Return where
                 End Get
@@ -435,7 +435,7 @@ Public MustInherit Class _PlanoSaudeDescontos
 
             Public ReadOnly Property NumCapRHRes_psd() As WhereParameter
                 Get
-                    Dim where As WhereParameter = New WhereParameter("NumCapRHRes_psd", PlanoSaudeDescontos.Parameters.NumCapRHRes_psd, WhereParameter.Operand.EqualTo)
+                    Dim where As WhereParameter = New WhereParameter("NumCapRHRes_psd", PlanoSaudeDescontos.Parameters.NumCapRHRes_psd, WhereParameter.Operand.Equal)
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
                     Return where
                 End Get
@@ -443,7 +443,7 @@ Public MustInherit Class _PlanoSaudeDescontos
 
             Public ReadOnly Property NumRes_psd() As WhereParameter
                 Get
-                    Dim where As WhereParameter = New WhereParameter("NumRes_psd", PlanoSaudeDescontos.Parameters.NumRes_psd, WhereParameter.Operand.EqualTo)
+                    Dim where As WhereParameter = New WhereParameter("NumRes_psd", PlanoSaudeDescontos.Parameters.NumRes_psd, WhereParameter.Operand.Equal)
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
                     Return where
                 End Get
@@ -958,7 +958,7 @@ Public MustInherit Class _PlanoSaudeDescontos
             If (Me._joinparameter.JoinConditions.ContainsKey(referenceText) = True) Then
                 condition = Me._joinparameter.JoinConditions(referenceText)
             Else
-                condition = New JoinCondition(referenceText, ColumnParameter, "", WhereParameter.Operand.EqualTo, False, Nothing, Nothing)
+                condition = New JoinCondition(referenceText, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
                 Me._joinparameter.AddJoinCondition(condition)
             End If
 
@@ -1216,7 +1216,7 @@ Public MustInherit Class _PlanoSaudeDescontos
                     Else
                         ' The last argument names this table, PlanoSaudeDescontos, as the side the
                         ' column belongs to. The condition starts with the EqualTo operand.
-                        where = New JoinCondition("CodPlano_psd", _PlanoSaudeDescontos.Parameters.CodPlano_psd, "", WhereParameter.Operand.EqualTo, False, Nothing, "PlanoSaudeDescontos")
+                        where = New JoinCondition("CodPlano_psd", _PlanoSaudeDescontos.Parameters.CodPlano_psd, "", WhereParameter.Operand.Equal, False, Nothing, "PlanoSaudeDescontos")
                         Me._clause.AddJoinCondition(where)
                     End If
                     Return where
@@ -1229,7 +1229,7 @@ Public MustInherit Class _PlanoSaudeDescontos
                     If (Me._clause.JoinConditions.ContainsKey("CodTab_psd")) Then
                         where = Me._clause.JoinConditions("CodTab_psd")
                     Else
-                        where = New JoinCondition("CodTab_psd", _PlanoSaudeDescontos.Parameters.CodTab_psd, "", WhereParameter.Operand.EqualTo, False, Nothing, "PlanoSaudeDescontos")
+                        where = New JoinCondition("CodTab_psd", _PlanoSaudeDescontos.Parameters.CodTab_psd, "", WhereParameter.Operand.Equal, False, Nothing, "PlanoSaudeDescontos")
                         Me._clause.AddJoinCondition(where)
                     End If
                     Return where
@@ -1242,7 +1242,7 @@ Public MustInherit Class _PlanoSaudeDescontos
                     If (Me._clause.JoinConditions.ContainsKey("CodBen_psd")) Then
                         where = Me._clause.JoinConditions("CodBen_psd")
                     Else
-                        where = New JoinCondition("CodBen_psd", _PlanoSaudeDescontos.Parameters.CodBen_psd, "", WhereParameter.Operand.EqualTo, False, Nothing, "PlanoSaudeDescontos")
+                        where = New JoinCondition("CodBen_psd", _PlanoSaudeDescontos.Parameters.CodBen_psd, "", WhereParameter.Operand.Equal, False, Nothing, "PlanoSaudeDescontos")
                         Me._clause.AddJoinCondition(where)
                     End If
                     Return where
@@ -1255,7 +1255,7 @@ Public MustInherit Class _PlanoSaudeDescontos
                     If (Me._clause.JoinConditions.ContainsKey("MesFolha_psd")) Then
                         where = Me._clause.JoinConditions("MesFolha_psd")
                     Else
-                        where = New JoinCondition("MesFolha_psd", _PlanoSaudeDescontos.Parameters.MesFolha_psd, "", WhereParameter.Operand.EqualTo, False, Nothing, "PlanoSaudeDescontos")
+                        where = New JoinCondition("MesFolha_psd", _PlanoSaudeDescontos.Parameters.MesFolha_psd, "", WhereParameter.Operand.Equal, False, Nothing, "PlanoSaudeDescontos")
                         Me._clause.AddJoinCondition(where)
                     End If
                     Return where
@@ -1268,7 +1268,7 @@ Public MustInherit Class _PlanoSaudeDescontos
                     If (Me._clause.JoinConditions.ContainsKey("Valor_psd")) Then
                         where = Me._clause.JoinConditions("Valor_psd")
                     Else
-                        where = New JoinCondition("Valor_psd", _PlanoSaudeDescontos.Parameters.Valor_psd, "", WhereParameter.Operand.EqualTo, False, Nothing, "PlanoSaudeDescontos")
+                        where = New JoinCondition("Valor_psd", _PlanoSaudeDescontos.Parameters.Valor_psd, "", WhereParameter.Operand.Equal, False, Nothing, "PlanoSaudeDescontos")
                         Me._clause.AddJoinCondition(where)
                     End If
                     Return where
@@ -1281,7 +1281,7 @@ Public MustInherit Class _PlanoSaudeDescontos
                     If (Me._clause.JoinConditions.ContainsKey("Tipo_psd")) Then
                         where = Me._clause.JoinConditions("Tipo_psd")
                     Else
-                        where = New JoinCondition("Tipo_psd", _PlanoSaudeDescontos.Parameters.Tipo_psd, "", WhereParameter.Operand.EqualTo, False, Nothing, "PlanoSaudeDescontos")
+                        where = New JoinCondition("Tipo_psd", _PlanoSaudeDescontos.Parameters.Tipo_psd, "", WhereParameter.Operand.Equal, False, Nothing, "PlanoSaudeDescontos")
                         Me._clause.AddJoinCondition(where)
                     End If
                     Return where
@@ -1294,7 +1294,7 @@ Public MustInherit Class _PlanoSaudeDescontos
                     If (Me._clause.JoinConditions.ContainsKey("UsrCad_psd")) Then
                         where = Me._clause.JoinConditions("UsrCad_psd")
                     Else
-                        where = New JoinCondition("UsrCad_psd", _PlanoSaudeDescontos.Parameters.UsrCad_psd, "", WhereParameter.Operand.EqualTo, False, Nothing, "PlanoSaudeDescontos")
+                        where = New JoinCondition("UsrCad_psd", _PlanoSaudeDescontos.Parameters.UsrCad_psd, "", WhereParameter.Operand.Equal, False, Nothing, "PlanoSaudeDescontos")
                         Me._clause.AddJoinCondition(where)
                     End If
                     Return where
@@ -1307,7 +1307,7 @@ Public MustInherit Class _PlanoSaudeDescontos
                     If (Me._clause.JoinConditions.ContainsKey("Data_Cad_psd")) Then
                         where = Me._clause.JoinConditions("Data_Cad_psd")
                     Else
-                        where = New JoinCondition("Data_Cad_psd", _PlanoSaudeDescontos.Parameters.Data_Cad_psd, "", WhereParameter.Operand.EqualTo, False, Nothing, "PlanoSaudeDescontos")
+                        where = New JoinCondition("Data_Cad_psd", _PlanoSaudeDescontos.Parameters.Data_Cad_psd, "", WhereParameter.Operand.Equal, False, Nothing, "PlanoSaudeDescontos")
                         Me._clause.AddJoinCondition(where)
                     End If
                     Return where
@@ -1320,7 +1320,7 @@ Public MustInherit Class _PlanoSaudeDescontos
                     If (Me._clause.JoinConditions.ContainsKey("Observacao_psd")) Then
                         where = Me._clause.JoinConditions("Observacao_psd")
                     Else
-                        where = New JoinCondition("Observacao_psd", _PlanoSaudeDescontos.Parameters.Observacao_psd, "", WhereParameter.Operand.EqualTo, False, Nothing, "PlanoSaudeDescontos")
+                        where = New JoinCondition("Observacao_psd", _PlanoSaudeDescontos.Parameters.Observacao_psd, "", WhereParameter.Operand.Equal, False, Nothing, "PlanoSaudeDescontos")
                         Me._clause.AddJoinCondition(where)
                     End If
                     Return where
@@ -1333,7 +1333,7 @@ Public MustInherit Class _PlanoSaudeDescontos
                     If (Me._clause.JoinConditions.ContainsKey("CodProvDesc_psd")) Then
                         where = Me._clause.JoinConditions("CodProvDesc_psd")
                     Else
-                        where = New JoinCondition("CodProvDesc_psd", _PlanoSaudeDescontos.Parameters.CodProvDesc_psd, "", WhereParameter.Operand.EqualTo, False, Nothing, "PlanoSaudeDescontos")
+                        where = New JoinCondition("CodProvDesc_psd", _PlanoSaudeDescontos.Parameters.CodProvDesc_psd, "", WhereParameter.Operand.Equal, False, Nothing, "PlanoSaudeDescontos")
                         Me._clause.AddJoinCondition(where)
                     End If
                     Return where
@@ -1346,7 +1346,7 @@ Public MustInherit Class _PlanoSaudeDescontos
                     If (Me._clause.JoinConditions.ContainsKey("Dirf_psd")) Then
                         where = Me._clause.JoinConditions("Dirf_psd")
                     Else
-                        where = New JoinCondition("Dirf_psd", _PlanoSaudeDescontos.Parameters.Dirf_psd, "", WhereParameter.Operand.EqualTo, False, Nothing, "PlanoSaudeDescontos")
+                        where = New JoinCondition("Dirf_psd", _PlanoSaudeDescontos.Parameters.Dirf_psd, "", WhereParameter.Operand.Equal, False, Nothing, "PlanoSaudeDescontos")
                         Me._clause.AddJoinCondition(where)
                     End If
                     Return where
@@ -1359,7 +1359,7 @@ Public MustInherit Class _PlanoSaudeDescontos
                     If (Me._clause.JoinConditions.ContainsKey("DataAlt_psd")) Then
                         where = Me._clause.JoinConditions("DataAlt_psd")
                     Else
-                        where = New JoinCondition("DataAlt_psd", _PlanoSaudeDescontos.Parameters.DataAlt_psd, "", WhereParameter.Operand.EqualTo, False, Nothing, "PlanoSaudeDescontos")
+                        where = New JoinCondition("DataAlt_psd", _PlanoSaudeDescontos.Parameters.DataAlt_psd, "", WhereParameter.Operand.Equal, False, Nothing, "PlanoSaudeDescontos")
                         Me._clause.AddJoinCondition(where)
                     End If
                     Return where
@@ -1372,7 +1372,7 @@ Public MustInherit Class _PlanoSaudeDescontos
                     If (Me._clause.JoinConditions.ContainsKey("UsrAlt_psd")) Then
                         where = Me._clause.JoinConditions("UsrAlt_psd")
                     Else
-                        where = New JoinCondition("UsrAlt_psd", _PlanoSaudeDescontos.Parameters.UsrAlt_psd, "", WhereParameter.Operand.EqualTo, False, Nothing, "PlanoSaudeDescontos")
+                        where = New JoinCondition("UsrAlt_psd", _PlanoSaudeDescontos.Parameters.UsrAlt_psd, "", WhereParameter.Operand.Equal, False, Nothing, "PlanoSaudeDescontos")
                         Me._clause.AddJoinCondition(where)
                     End If
                     Return where
@@ -1385,7 +1385,7 @@ Public MustInherit Class _PlanoSaudeDescontos
                     If (Me._clause.JoinConditions.ContainsKey("MesReferencia_psd")) Then
                         where = Me._clause.JoinConditions("MesReferencia_psd")
                     Else
-                        where = New JoinCondition("MesReferencia_psd", _PlanoSaudeDescontos.Parameters.MesReferencia_psd, "", WhereParameter.Operand.EqualTo, False, Nothing, "PlanoSaudeDescontos")
+                        where = New JoinCondition("MesReferencia_psd", _PlanoSaudeDescontos.Parameters.MesReferencia_psd, "", WhereParameter.Operand.Equal, False, Nothing, "PlanoSaudeDescontos")
                         Me._clause.AddJoinCondition(where)
                     End If
                     Return where
@@ -1398,7 +1398,7 @@ Public MustInherit Class _PlanoSaudeDescontos
                     If (Me._clause.JoinConditions.ContainsKey("CodEmp_psd")) Then
                         where = Me._clause.JoinConditions("CodEmp_psd")
                     Else
-                        where = New JoinCondition("CodEmp_psd", _PlanoSaudeDescontos.Parameters.CodEmp_psd, "", WhereParameter.Operand.EqualTo, False, Nothing, "PlanoSaudeDescontos")
+                        where = New JoinCondition("CodEmp_psd", _PlanoSaudeDescontos.Parameters.CodEmp_psd, "", WhereParameter.Operand.Equal, False, Nothing, "PlanoSaudeDescontos")
                         Me._clause.AddJoinCondition(where)
                     End If
                     Return where
@@ -1411,7 +1411,7 @@ Public MustInherit Class _PlanoSaudeDescontos
                     If (Me._clause.JoinConditions.ContainsKey("LocalCalculo_psd")) Then
                         where = Me._clause.JoinConditions("LocalCalculo_psd")
                     Else
-                        where = New JoinCondition("LocalCalculo_psd", _PlanoSaudeDescontos.Parameters.LocalCalculo_psd, "", WhereParameter.Operand.EqualTo, False, Nothing, "PlanoSaudeDescontos")
+                        where = New JoinCondition("LocalCalculo_psd", _PlanoSaudeDescontos.Parameters.LocalCalculo_psd, "", WhereParameter.Operand.Equal, False, Nothing, "PlanoSaudeDescontos")
                         Me._clause.AddJoinCondition(where)
                     End If
                     Return where
@@ -1424,7 +1424,7 @@ Public MustInherit Class _PlanoSaudeDescontos
                     If (Me._clause.JoinConditions.ContainsKey("NumPsf_psd")) Then
                         where = Me._clause.JoinConditions("NumPsf_psd")
                     Else
-                        where = New JoinCondition("NumPsf_psd", _PlanoSaudeDescontos.Parameters.NumPsf_psd, "", WhereParameter.Operand.EqualTo, False, Nothing, "PlanoSaudeDescontos")
+                        where = New JoinCondition("NumPsf_psd", _PlanoSaudeDescontos.Parameters.NumPsf_psd, "", WhereParameter.Operand.Equal, False, Nothing, "PlanoSaudeDescontos")
                         Me._clause.AddJoinCondition(where)
                     End If
                     Return where
@@ -1437,7 +1437,7 @@ Public MustInherit Class _PlanoSaudeDescontos
                     If (Me._clause.JoinConditions.ContainsKey("Numero_psd")) Then
                         where = Me._clause.JoinConditions("Numero_psd")
                     Else
-                        where = New JoinCondition("Numero_psd", _PlanoSaudeDescontos.Parameters.Numero_psd, "", WhereParameter.Operand.EqualTo, False, Nothing, "PlanoSaudeDescontos")
+                        where = New JoinCondition("Numero_psd", _PlanoSaudeDescontos.Parameters.Numero_psd, "", WhereParameter.Operand.Equal, False, Nothing, "PlanoSaudeDescontos")
                         Me._clause.AddJoinCondition(where)
                     End If
                     Return where
@@ -1450,7 +1450,7 @@ Public MustInherit Class _PlanoSaudeDescontos
                     If (Me._clause.JoinConditions.ContainsKey("NumCapRHRes_psd")) Then
                         where = Me._clause.JoinConditions("NumCapRHRes_psd")
                     Else
-                        where = New JoinCondition("NumCapRHRes_psd", _PlanoSaudeDescontos.Parameters.NumCapRHRes_psd, "", WhereParameter.Operand.EqualTo, False, Nothing, "PlanoSaudeDescontos")
+                        where = New JoinCondition("NumCapRHRes_psd", _PlanoSaudeDescontos.Parameters.NumCapRHRes_psd, "", WhereParameter.Operand.Equal, False, Nothing, "PlanoSaudeDescontos")
                         Me._clause.AddJoinCondition(where)
                     End If
                     Return where
@@ -1463,7 +1463,7 @@ Public MustInherit Class _PlanoSaudeDescontos
                     If (Me._clause.JoinConditions.ContainsKey("NumRes_psd")) Then
                         where = Me._clause.JoinConditions("NumRes_psd")
                     Else
-                        where = New JoinCondition("NumRes_psd", _PlanoSaudeDescontos.Parameters.NumRes_psd, "", WhereParameter.Operand.EqualTo, False, Nothing, "PlanoSaudeDescontos")
+                        where = New JoinCondition("NumRes_psd", _PlanoSaudeDescontos.Parameters.NumRes_psd, "", WhereParameter.Operand.Equal, False, Nothing, "PlanoSaudeDescontos")
                         Me._clause.AddJoinCondition(where)
                     End If
                     Return where

@@ -177,7 +177,6 @@ Public MustInherit Class _PlanoSaudeEmpresa
     ''' COM clients cannot read the constants of ColumnNames, so the same names are exposed here as
     ''' read-only properties. Each property must return exactly the matching constant.
     ''' </summary>
-    <System.Runtime.InteropServices.ClassInterface(System.Runtime.InteropServices.ClassInterfaceType.None)> _
     <Microsoft.VisualBasic.ComClass()> _
 	Public Class PlanoSaudeEmpresaColumnNames
  	

@@ -432,7 +432,7 @@ Public MustInherit Class _PreAcompEntrega
 	
 			Public ReadOnly Property Num_pae() As WhereParameter
 				Get
-					Dim where As WhereParameter = New WhereParameter(ColumnNames.Num_pae, Parameters.Num_pae, WhereParameter.Operand.AND_)
+					Dim where As WhereParameter = New WhereParameter(ColumnNames.Num_pae, Parameters.Num_pae, WhereParameter.Operand.Equal)
 					Me._clause._entity.Query.AddWhereParemeter(_clause._entity.QuerySource, where)
 					Return where
 				End Get
@@ -440,7 +440,7 @@ Public MustInherit Class _PreAcompEntrega
 
 			Public ReadOnly Property Empresa_pae() As WhereParameter
 				Get
-					Dim where As WhereParameter = New WhereParameter(ColumnNames.Empresa_pae, Parameters.Empresa_pae, WhereParameter.Operand.AND_)
+					Dim where As WhereParameter = New WhereParameter(ColumnNames.Empresa_pae, Parameters.Empresa_pae, WhereParameter.Operand.Equal)
 					Me._clause._entity.Query.AddWhereParemeter(_clause._entity.QuerySource, where)
 					Return where
 				End Get
@@ -448,7 +448,7 @@ Public MustInherit Class _PreAcompEntrega
 
 			Public ReadOnly Property Obra_pae() As WhereParameter
 				Get
-					Dim where As WhereParameter = New WhereParameter(ColumnNames.Obra_pae, Parameters.Obra_pae, WhereParameter.Operand.AND_)
+					Dim where As WhereParameter = New WhereParameter(ColumnNames.Obra_pae, Parameters.Obra_pae, WhereParameter.Operand.Equal)
 					Me._clause._entity.Query.AddWhereParemeter(_clause._entity.QuerySource, where)
 					Return where
 				End Get
@@ -456,7 +456,7 @@ Public MustInherit Class _PreAcompEntrega
 
 			Public ReadOnly Property NumProc_pae() As WhereParameter
 				Get
-					Dim where As WhereParameter = New WhereParameter(ColumnNames.NumProc_pae, Parameters.NumProc_pae, WhereParameter.Operand.AND_)
+					Dim where As WhereParameter = New WhereParameter(ColumnNames.NumProc_pae, Parameters.NumProc_pae, WhereParameter.Operand.Equal)
 					Me._clause._entity.Query.AddWhereParemeter(_clause._entity.QuerySource, where)
 					Return where
 				End Get
@@ -464,7 +464,7 @@ Public MustInherit Class _PreAcompEntrega
 
 			Public ReadOnly Property ChaveNFe_pae() As WhereParameter
 				Get
-					Dim where As WhereParameter = New WhereParameter(ColumnNames.ChaveNFe_pae, Parameters.ChaveNFe_pae, WhereParameter.Operand.AND_)
+					Dim where As WhereParameter = New WhereParameter(ColumnNames.ChaveNFe_pae, Parameters.ChaveNFe_pae, WhereParameter.Operand.Equal)
 					Me._clause._entity.Query.AddWhereParemeter(_clause._entity.QuerySource, where)
 					Return where
 				End Get
@@ -472,7 +472,7 @@ Public MustInherit Class _PreAcompEntrega
 
 			Public ReadOnly Property ChaveNfeFrete_pae() As WhereParameter
 				Get
-					Dim where As WhereParameter = New WhereParameter(ColumnNames.ChaveNfeFrete_pae, Parameters.ChaveNfeFrete_pae, WhereParameter.Operand.AND_)
+					Dim where As WhereParameter = New WhereParameter(ColumnNames.ChaveNfeFrete_pae, Parameters.ChaveNfeFrete_pae, WhereParameter.Operand.Equal)
 					Me._clause._entity.Query.AddWhereParemeter(_clause._entity.QuerySource, where)
 					Return where
 				End Get
@@ -480,7 +480,7 @@ Public MustInherit Class _PreAcompEntrega
 
 			Public ReadOnly Property CodigoBarra_pae() As WhereParameter
 				Get
-					Dim where As WhereParameter = New WhereParameter(ColumnNames.CodigoBarra_pae, Parameters.CodigoBarra_pae, WhereParameter.Operand.AND_)
+					Dim where As WhereParameter = New WhereParameter(ColumnNames.CodigoBarra_pae, Parameters.CodigoBarra_pae, WhereParameter.Operand.Equal)
 					Me._clause._entity.Query.AddWhereParemeter(_clause._entity.QuerySource, where)
 					Return where
 				End Get
@@ -488,7 +488,7 @@ Public MustInherit Class _PreAcompEntrega
 
 			Public ReadOnly Property CodigoBarraFrete_pae() As WhereParameter
 				Get
-					Dim where As WhereParameter = New WhereParameter(ColumnNames.CodigoBarraFrete_pae, Parameters.CodigoBarraFrete_pae, WhereParameter.Operand.AND_)
+					Dim where As WhereParameter = New WhereParameter(ColumnNames.CodigoBarraFrete_pae, Parameters.CodigoBarraFrete_pae, WhereParameter.Operand.Equal)
 					Me._clause._entity.Query.AddWhereParemeter(_clause._entity.QuerySource, where)
 					Return where
 				End Get
@@ -496,7 +496,7 @@ Public MustInherit Class _PreAcompEntrega
 
 			Public ReadOnly Property UsrCad_pae() As WhereParameter
 				Get
-					Dim where As WhereParameter = New WhereParameter(ColumnNames.UsrCad_pae, Parameters.UsrCad_pae, WhereParameter.Operand.AND_)
+					Dim where As WhereParameter = New WhereParameter(ColumnNames.UsrCad_pae, Parameters.UsrCad_pae, WhereParameter.Operand.Equal)
 					Me._clause._entity.Query.AddWhereParemeter(_clause._entity.QuerySource, where)
 					Return where
 				End Get
@@ -504,7 +504,7 @@ Public MustInherit Class _PreAcompEntrega
 
 			Public ReadOnly Property DataCad_pae() As WhereParameter
 				Get
-					Dim where As WhereParameter = New WhereParameter(ColumnNames.DataCad_pae, Parameters.DataCad_pae, WhereParameter.Operand.AND_)
+					Dim where As WhereParameter = New WhereParameter(ColumnNames.DataCad_pae, Parameters.DataCad_pae, WhereParameter.Operand.Equal)
 					Me._clause._entity.Query.AddWhereParemeter(_clause._entity.QuerySource, where)
 					Return where
 				End Get
@@ -512,7 +512,7 @@ Public MustInherit Class _PreAcompEntrega
 
 			Public ReadOnly Property UsrAlt_pae() As WhereParameter
 				Get
-					Dim where As WhereParameter = New WhereParameter(ColumnNames.UsrAlt_pae, Parameters.UsrAlt_pae, WhereParameter.Operand.AND_)
+					Dim where As WhereParameter = New WhereParameter(ColumnNames.UsrAlt_pae, Parameters.UsrAlt_pae, WhereParameter.Operand.Equal)
 					Me._clause._entity.Query.AddWhereParemeter(_clause._entity.QuerySource, where)
 					Return where
 				End Get
@@ -520,7 +520,7 @@ Public MustInherit Class _PreAcompEntrega
 
 			Public ReadOnly Property DataAlt_pae() As WhereParameter
 				Get
-					Dim where As WhereParameter = New WhereParameter(ColumnNames.DataAlt_pae, Parameters.DataAlt_pae, WhereParameter.Operand.AND_)
+					Dim where As WhereParameter = New WhereParameter(ColumnNames.DataAlt_pae, Parameters.DataAlt_pae, WhereParameter.Operand.Equal)
 					Me._clause._entity.Query.AddWhereParemeter(_clause._entity.QuerySource, where)
 					Return where
 				End Get
@@ -528,7 +528,7 @@ Public MustInherit Class _PreAcompEntrega
 
 			Public ReadOnly Property Status_pae() As WhereParameter
 				Get
-					Dim where As WhereParameter = New WhereParameter(ColumnNames.Status_pae, Parameters.Status_pae, WhereParameter.Operand.AND_)
+					Dim where As WhereParameter = New WhereParameter(ColumnNames.Status_pae, Parameters.Status_pae, WhereParameter.Operand.Equal)
 					Me._clause._entity.Query.AddWhereParemeter(_clause._entity.QuerySource, where)
 					Return where
 				End Get
@@ -1225,7 +1225,7 @@ Public MustInherit Class _PreAcompEntrega
 											' The condition names "PreAcompEntrega" as its table
 											' and always uses AND.
 											where = New JoinCondition(PreAcompEntrega.ColumnNames.Num_pae, Parameters.Num_pae,
-														"", WhereParameter.Operand.AND_, False, Nothing, "PreAcompEntrega")	
+														"", WhereParameter.Operand.Equal, False, Nothing, "PreAcompEntrega")	
 						_clause.AddJoinCondition(where)
 					end if							
 					Return where
@@ -1239,7 +1239,7 @@ Public MustInherit Class _PreAcompEntrega
 						where = _clause.JoinConditions("Empresa_pae")
 					else
 											where = New JoinCondition(PreAcompEntrega.ColumnNames.Empresa_pae, Parameters.Empresa_pae,
-														"", WhereParameter.Operand.AND_, False, Nothing, "PreAcompEntrega")	
+														"", WhereParameter.Operand.Equal, False, Nothing, "PreAcompEntrega")	
 						_clause.AddJoinCondition(where)
 					end if							
 					Return where
@@ -1253,7 +1253,7 @@ Public MustInherit Class _PreAcompEntrega
 						where = _clause.JoinConditions("Obra_pae")
 					else
 											where = New JoinCondition(PreAcompEntrega.ColumnNames.Obra_pae, Parameters.Obra_pae,
-														"", WhereParameter.Operand.AND_, False, Nothing, "PreAcompEntrega")	
+														"", WhereParameter.Operand.Equal, False, Nothing, "PreAcompEntrega")	
 						_clause.AddJoinCondition(where)
 					end if							
 					Return where
@@ -1267,7 +1267,7 @@ Public MustInherit Class _PreAcompEntrega
 						where = _clause.JoinConditions("NumProc_pae")
 					else
 											where = New JoinCondition(PreAcompEntrega.ColumnNames.NumProc_pae, Parameters.NumProc_pae,
-														"", WhereParameter.Operand.AND_, False, Nothing, "PreAcompEntrega")	
+														"", WhereParameter.Operand.Equal, False, Nothing, "PreAcompEntrega")	
 						_clause.AddJoinCondition(where)
 					end if							
 					Return where
@@ -1281,7 +1281,7 @@ Public MustInherit Class _PreAcompEntrega
 						where = _clause.JoinConditions("ChaveNFe_pae")
 					else
 											where = New JoinCondition(PreAcompEntrega.ColumnNames.ChaveNFe_pae, Parameters.ChaveNFe_pae,
-														"", WhereParameter.Operand.AND_, False, Nothing, "PreAcompEntrega")	
+														"", WhereParameter.Operand.Equal, False, Nothing, "PreAcompEntrega")	
 						_clause.AddJoinCondition(where)
 					end if							
 					Return where
@@ -1295,7 +1295,7 @@ Public MustInherit Class _PreAcompEntrega
 						where = _clause.JoinConditions("ChaveNfeFrete_pae")
 					else
 											where = New JoinCondition(PreAcompEntrega.ColumnNames.ChaveNfeFrete_pae, Parameters.ChaveNfeFrete_pae,
-														"", WhereParameter.Operand.AND_, False, Nothing, "PreAcompEntrega")	
+														"", WhereParameter.Operand.Equal, False, Nothing, "PreAcompEntrega")	
 						_clause.AddJoinCondition(where)
 					end if							
 					Return where
@@ -1309,7 +1309,7 @@ Public MustInherit Class _PreAcompEntrega
 						where = _clause.JoinConditions("CodigoBarra_pae")
 					else
 											where = New JoinCondition(PreAcompEntrega.ColumnNames.CodigoBarra_pae, Parameters.CodigoBarra_pae,
-														"", WhereParameter.Operand.AND_, False, Nothing, "PreAcompEntrega")	
+														"", WhereParameter.Operand.Equal, False, Nothing, "PreAcompEntrega")	
 						_clause.AddJoinCondition(where)
 					end if							
 					Return where
@@ -1323,7 +1323,7 @@ Public MustInherit Class _PreAcompEntrega
 						where = _clause.JoinConditions("CodigoBarraFrete_pae")
 					else
 											where = New JoinCondition(PreAcompEntrega.ColumnNames.CodigoBarraFrete_pae, Parameters.CodigoBarraFrete_pae,
-														"", WhereParameter.Operand.AND_, False, Nothing, "PreAcompEntrega")	
+														"", WhereParameter.Operand.Equal, False, Nothing, "PreAcompEntrega")	
 						_clause.AddJoinCondition(where)
 					end if							
 					Return where
@@ -1337,7 +1337,7 @@ Public MustInherit Class _PreAcompEntrega
 						where = _clause.JoinConditions("UsrCad_pae")
 					else
 											where = New JoinCondition(PreAcompEntrega.ColumnNames.UsrCad_pae, Parameters.UsrCad_pae,
-														"", WhereParameter.Operand.AND_, False, Nothing, "PreAcompEntrega")	
+														"", WhereParameter.Operand.Equal, False, Nothing, "PreAcompEntrega")	
 						_clause.AddJoinCondition(where)
 					end if							
 					Return where
@@ -1351,7 +1351,7 @@ Public MustInherit Class _PreAcompEntrega
 						where = _clause.JoinConditions("DataCad_pae")
 					else
 											where = New JoinCondition(PreAcompEntrega.ColumnNames.DataCad_pae, Parameters.DataCad_pae,
-														"", WhereParameter.Operand.AND_, False, Nothing, "PreAcompEntrega")	
+														"", WhereParameter.Operand.Equal, False, Nothing, "PreAcompEntrega")	
 						_clause.AddJoinCondition(where)
 					end if							
 					Return where
@@ -1365,7 +1365,7 @@ Public MustInherit Class _PreAcompEntrega
 						where = _clause.JoinConditions("UsrAlt_pae")
 					else
 											where = New JoinCondition(PreAcompEntrega.ColumnNames.UsrAlt_pae, Parameters.UsrAlt_pae,
-														"", WhereParameter.Operand.AND_, False, Nothing, "PreAcompEntrega")	
+														"", WhereParameter.Operand.Equal, False, Nothing, "PreAcompEntrega")	
 						_clause.AddJoinCondition(where)
 					end if							
 					Return where
@@ -1379,7 +1379,7 @@ Public MustInherit Class _PreAcompEntrega
 						where = _clause.JoinConditions("DataAlt_pae")
 					else
 											where = New JoinCondition(PreAcompEntrega.ColumnNames.DataAlt_pae, Parameters.DataAlt_pae,
-														"", WhereParameter.Operand.AND_, False, Nothing, "PreAcompEntrega")	
+														"", WhereParameter.Operand.Equal, False, Nothing, "PreAcompEntrega")	
 						_clause.AddJoinCondition(where)
 					end if							
 					Return where
@@ -1393,7 +1393,7 @@ Public MustInherit Class _PreAcompEntrega
 						where = _clause.JoinConditions("Status_pae")
 					else
 											where = New JoinCondition(PreAcompEntrega.ColumnNames.Status_pae, Parameters.Status_pae,
-														"", WhereParameter.Operand.AND_, False, Nothing, "PreAcompEntrega")	
+														"", WhereParameter.Operand.Equal, False, Nothing, "PreAcompEntrega")	
 						_clause.AddJoinCondition(where)
 					end if							
 					Return where

@@ -100,7 +100,7 @@ Public MustInherit Class _PropostaCAP
 			Public ReadOnly Property NumProp_pcap() As WhereParameter
 				Get
 					' Every condition added this way is combined with And_.
-					Dim whereParam As WhereParameter = New WhereParameter("NumProp_pcap", Parameters.NumProp_pcap, WhereParameter.Operand.And_)
+					Dim whereParam As WhereParameter = New WhereParameter("NumProp_pcap", Parameters.NumProp_pcap, WhereParameter.Operand.Equal)
 					Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource ,whereParam)
 					Return whereParam
 				End Get
@@ -108,7 +108,7 @@ Public MustInherit Class _PropostaCAP
 
 			Public ReadOnly Property NumTipoCap_pcap() As WhereParameter
 				Get
-					Dim whereParam As WhereParameter = New WhereParameter("NumTipoCap_pcap", Parameters.NumTipoCap_pcap, WhereParameter.Operand.And_)
+					Dim whereParam As WhereParameter = New WhereParameter("NumTipoCap_pcap", Parameters.NumTipoCap_pcap, WhereParameter.Operand.Equal)
 					Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource ,whereParam)
 					Return whereParam
 				End Get
@@ -116,7 +116,7 @@ Public MustInherit Class _PropostaCAP
 
 			Public ReadOnly Property CAP_pcap() As WhereParameter
 				Get
-					Dim whereParam As WhereParameter = New WhereParameter("CAP_pcap", Parameters.CAP_pcap, WhereParameter.Operand.And_)
+					Dim whereParam As WhereParameter = New WhereParameter("CAP_pcap", Parameters.CAP_pcap, WhereParameter.Operand.Equal)
 					Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource ,whereParam)
 					Return whereParam
 				End Get
@@ -528,7 +528,7 @@ Public MustInherit Class _PropostaCAP
                            return _clause.JoinConditions("NumProp_pcap")
                        End If
 
-                       Dim joinCond As JoinCondition = New JoinCondition("NumProp_pcap", Parameters.NumProp_pcap, "", WhereParameter.Operand.And_, False, nothing, "PropostaCAP")
+                       Dim joinCond As JoinCondition = New JoinCondition("NumProp_pcap", Parameters.NumProp_pcap, "", WhereParameter.Operand.Equal, False, nothing, "PropostaCAP")
                        Me._clause.AddJoinCondition(joinCond)
                        Return joinCond
                    End Get
@@ -540,7 +540,7 @@ Public MustInherit Class _PropostaCAP
                            return _clause.JoinConditions("NumTipoCap_pcap")
                        End If
 
-                       Dim joinCond As JoinCondition = New JoinCondition("NumTipoCap_pcap", Parameters.NumTipoCap_pcap, "", WhereParameter.Operand.And_, False, nothing, "PropostaCAP")
+                       Dim joinCond As JoinCondition = New JoinCondition("NumTipoCap_pcap", Parameters.NumTipoCap_pcap, "", WhereParameter.Operand.Equal, False, nothing, "PropostaCAP")
                        Me._clause.AddJoinCondition(joinCond)
                        Return joinCond
                    End Get
@@ -552,7 +552,7 @@ Public MustInherit Class _PropostaCAP
                            return _clause.JoinConditions("CAP_pcap")
                        End If
 
-                       Dim joinCond As JoinCondition = New JoinCondition("CAP_pcap", Parameters.CAP_pcap, "", WhereParameter.Operand.And_, False, nothing, "PropostaCAP")
+                       Dim joinCond As JoinCondition = New JoinCondition("CAP_pcap", Parameters.CAP_pcap, "", WhereParameter.Operand.Equal, False, nothing, "PropostaCAP")
                        Me._clause.AddJoinCondition(joinCond)
                        Return joinCond
                    End Get
@@ -595,7 +595,7 @@ Public MustInherit Class _PropostaCAP
                If _joinparameter.JoinConditions.ContainsKey(ColumnName) Then
                    join = _joinparameter.JoinConditions(ColumnName)
                Else
-                   join = New JoinCondition(ColumnName, ColumnParameter,"",WhereParameter.Operand.And_, False, Nothing, Nothing)
+                   join = New JoinCondition(ColumnName, ColumnParameter,"",WhereParameter.Operand.Equal, False, Nothing, Nothing)
                    _joinparameter.AddJoinCondition(join)
                End If
 

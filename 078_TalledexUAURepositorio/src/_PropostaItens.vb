@@ -816,7 +816,7 @@ Public MustInherit Class _PropostaItens
                 Get
                     ' Each read adds this condition to the entity's Query under QuerySource.
                     ' The operand starts as EQ.
-                    Dim where As WhereParameter = New WhereParameter("Empresa_pit", Parameters.Empresa_pit, WhereParameter.Operand.EQ)
+                    Dim where As WhereParameter = New WhereParameter("Empresa_pit", Parameters.Empresa_pit, WhereParameter.Operand.Equal)
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
                     Return where
                 End Get
@@ -824,7 +824,7 @@ Public MustInherit Class _PropostaItens
 
             Public ReadOnly Property NumProp_pit() As WhereParameter
                 Get
-                    Dim where As WhereParameter = New WhereParameter("NumProp_pit", Parameters.NumProp_pit, WhereParameter.Operand.EQ)
+                    Dim where As WhereParameter = New WhereParameter("NumProp_pit", Parameters.NumProp_pit, WhereParameter.Operand.Equal)
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
                     Return where
                 End Get
@@ -832,7 +832,7 @@ Public MustInherit Class _PropostaItens
 
             Public ReadOnly Property Prod_pit() As WhereParameter
                 Get
-                    Dim where As WhereParameter = New WhereParameter("Prod_pit", Parameters.Prod_pit, WhereParameter.Operand.EQ)
+                    Dim where As WhereParameter = New WhereParameter("Prod_pit", Parameters.Prod_pit, WhereParameter.Operand.Equal)
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
                     Return where
                 End Get
@@ -840,7 +840,7 @@ Public MustInherit Class _PropostaItens
 
             Public ReadOnly Property NumPer_pit() As WhereParameter
                 Get
-                    Dim where As WhereParameter = New WhereParameter("NumPer_pit", Parameters.NumPer_pit, WhereParameter.Operand.EQ)
+                    Dim where As WhereParameter = New WhereParameter("NumPer_pit", Parameters.NumPer_pit, WhereParameter.Operand.Equal)
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
                     Return where
                 End Get
@@ -848,7 +848,7 @@ Public MustInherit Class _PropostaItens
 
             Public ReadOnly Property PrecoProd_pit() As WhereParameter
                 Get
-                    Dim where As WhereParameter = New WhereParameter("PrecoProd_pit", Parameters.PrecoProd_pit, WhereParameter.Operand.EQ)
+                    Dim where As WhereParameter = New WhereParameter("PrecoProd_pit", Parameters.PrecoProd_pit, WhereParameter.Operand.Equal)
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
                     Return where
                 End Get
@@ -856,7 +856,7 @@ Public MustInherit Class _PropostaItens
 
             Public ReadOnly Property Qtde_pit() As WhereParameter
                 Get
-                    Dim where As WhereParameter = New WhereParameter("Qtde_pit", Parameters.Qtde_pit, WhereParameter.Operand.EQ)
+                    Dim where As WhereParameter = New WhereParameter("Qtde_pit", Parameters.Qtde_pit, WhereParameter.Operand.Equal)
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
                     Return where
                 End Get
@@ -864,7 +864,7 @@ Public MustInherit Class _PropostaItens
 
             Public ReadOnly Property Contrato_pit() As WhereParameter
                 Get
-                    Dim where As WhereParameter = New WhereParameter("Contrato_pit", Parameters.Contrato_pit, WhereParameter.Operand.EQ)
+                    Dim where As WhereParameter = New WhereParameter("Contrato_pit", Parameters.Contrato_pit, WhereParameter.Operand.Equal)
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
                     Return where
                 End Get
@@ -872,7 +872,7 @@ Public MustInherit Class _PropostaItens
 
             Public ReadOnly Property Item_pit() As WhereParameter
                 Get
-                    Dim where As WhereParameter = New WhereParameter("Item_pit", Parameters.Item_pit, WhereParameter.Operand.EQ)
+                    Dim where As WhereParameter = New WhereParameter("Item_pit", Parameters.Item_pit, WhereParameter.Operand.Equal)
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
                     Return where
                 End Get
@@ -880,7 +880,7 @@ Public MustInherit Class _PropostaItens
 
             Public ReadOnly Property ValComissaoDir_pit() As WhereParameter
                 Get
-                    Dim where As WhereParameter = New WhereParameter("ValComissaoDir_pit", Parameters.ValComissaoDir_pit, WhereParameter.Operand.EQ)
+                    Dim where As WhereParameter = New WhereParameter("ValComissaoDir_pit", Parameters.ValComissaoDir_pit, WhereParameter.Operand.Equal)
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
                     Return where
                 End Get
@@ -888,7 +888,7 @@ Public MustInherit Class _PropostaItens
 
             Public ReadOnly Property PorcentComissao_pit() As WhereParameter
                 Get
-                    Dim where As WhereParameter = New WhereParameter("PorcentComissao_pit", Parameters.PorcentComissao_pit, WhereParameter.Operand.EQ)
+                    Dim where As WhereParameter = New WhereParameter("PorcentComissao_pit", Parameters.PorcentComissao_pit, WhereParameter.Operand.Equal)
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
                     Return where
                 End Get
@@ -896,7 +896,7 @@ Public MustInherit Class _PropostaItens
 
             Public ReadOnly Property UnicoItemDimob_pit() As WhereParameter
                 Get
-                    Dim where As WhereParameter = New WhereParameter("UnicoItemDimob_pit", Parameters.UnicoItemDimob_pit, WhereParameter.Operand.EQ)
+                    Dim where As WhereParameter = New WhereParameter("UnicoItemDimob_pit", Parameters.UnicoItemDimob_pit, WhereParameter.Operand.Equal)
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
                     Return where
                 End Get
@@ -1580,7 +1580,7 @@ Public MustInherit Class _PropostaItens
             If Me._joinparameter.JoinConditions.ContainsKey(fromcolumn) Then
                 jc = Me._joinparameter.JoinConditions(fromcolumn)
             Else
-                jc = New JoinCondition(fromcolumn, ColumnParameter, "", WhereParameter.Operand.EQ, False, Nothing, Nothing)
+                jc = New JoinCondition(fromcolumn, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
                 Me._joinparameter.AddJoinCondition(jc)
             End If
 
@@ -1718,7 +1718,7 @@ Public MustInherit Class _PropostaItens
                     Else
                         ' New conditions are tagged with the table name "PropostaItens" so the
                         ' column is read from this table.
-                        Dim jc As JoinCondition = New JoinCondition("Empresa_pit", Parameters.Empresa_pit, "", WhereParameter.Operand.EQ, False, Nothing, "PropostaItens")
+                        Dim jc As JoinCondition = New JoinCondition("Empresa_pit", Parameters.Empresa_pit, "", WhereParameter.Operand.Equal, False, Nothing, "PropostaItens")
                         Me._clause.AddJoinCondition(jc)
                         Return jc
                     End If
@@ -1730,7 +1730,7 @@ Public MustInherit Class _PropostaItens
                     If Me._clause.JoinConditions.ContainsKey("NumProp_pit") Then
                         Return Me._clause.JoinConditions("NumProp_pit")
                     Else
-                        Dim jc As JoinCondition = New JoinCondition("NumProp_pit", Parameters.NumProp_pit, "", WhereParameter.Operand.EQ, False, Nothing, "PropostaItens")
+                        Dim jc As JoinCondition = New JoinCondition("NumProp_pit", Parameters.NumProp_pit, "", WhereParameter.Operand.Equal, False, Nothing, "PropostaItens")
                         Me._clause.AddJoinCondition(jc)
                         Return jc
                     End If
@@ -1742,7 +1742,7 @@ Public MustInherit Class _PropostaItens
                     If Me._clause.JoinConditions.ContainsKey("Prod_pit") Then
                         Return Me._clause.JoinConditions("Prod_pit")
                     Else
-                        Dim jc As JoinCondition = New JoinCondition("Prod_pit", Parameters.Prod_pit, "", WhereParameter.Operand.EQ, False, Nothing, "PropostaItens")
+                        Dim jc As JoinCondition = New JoinCondition("Prod_pit", Parameters.Prod_pit, "", WhereParameter.Operand.Equal, False, Nothing, "PropostaItens")
                         Me._clause.AddJoinCondition(jc)
                         Return jc
                     End If
@@ -1754,7 +1754,7 @@ Public MustInherit Class _PropostaItens
                     If Me._clause.JoinConditions.ContainsKey("NumPer_pit") Then
                         Return Me._clause.JoinConditions("NumPer_pit")
                     Else
-                        Dim jc As JoinCondition = New JoinCondition("NumPer_pit", Parameters.NumPer_pit, "", WhereParameter.Operand.EQ, False, Nothing, "PropostaItens")
+                        Dim jc As JoinCondition = New JoinCondition("NumPer_pit", Parameters.NumPer_pit, "", WhereParameter.Operand.Equal, False, Nothing, "PropostaItens")
                         Me._clause.AddJoinCondition(jc)
                         Return jc
                     End If
@@ -1766,7 +1766,7 @@ Public MustInherit Class _PropostaItens
                     If Me._clause.JoinConditions.ContainsKey("PrecoProd_pit") Then
                         Return Me._clause.JoinConditions("PrecoProd_pit")
                     Else
-                        Dim jc As JoinCondition = New JoinCondition("PrecoProd_pit", Parameters.PrecoProd_pit, "", WhereParameter.Operand.EQ, False, Nothing, "PropostaItens")
+                        Dim jc As JoinCondition = New JoinCondition("PrecoProd_pit", Parameters.PrecoProd_pit, "", WhereParameter.Operand.Equal, False, Nothing, "PropostaItens")
                         Me._clause.AddJoinCondition(jc)
                         Return jc
                     End If
@@ -1778,7 +1778,7 @@ Public MustInherit Class _PropostaItens
                     If Me._clause.JoinConditions.ContainsKey("Qtde_pit") Then
                         Return Me._clause.JoinConditions("Qtde_pit")
                     Else
-                        Dim jc As JoinCondition = New JoinCondition("Qtde_pit", Parameters.Qtde_pit, "", WhereParameter.Operand.EQ, False, Nothing, "PropostaItens")
+                        Dim jc As JoinCondition = New JoinCondition("Qtde_pit", Parameters.Qtde_pit, "", WhereParameter.Operand.Equal, False, Nothing, "PropostaItens")
                         Me._clause.AddJoinCondition(jc)
                         Return jc
                     End If
@@ -1790,7 +1790,7 @@ Public MustInherit Class _PropostaItens
                     If Me._clause.JoinConditions.ContainsKey("Contrato_pit") Then
                         Return Me._clause.JoinConditions("Contrato_pit")
                     Else
-                        Dim jc As JoinCondition = New JoinCondition("Contrato_pit", Parameters.Contrato_pit, "", WhereParameter.Operand.EQ, False, Nothing, "PropostaItens")
+                        Dim jc As JoinCondition = New JoinCondition("Contrato_pit", Parameters.Contrato_pit, "", WhereParameter.Operand.Equal, False, Nothing, "PropostaItens")
                         Me._clause.AddJoinCondition(jc)
                         Return jc
                     End If
@@ -1802,7 +1802,7 @@ Public MustInherit Class _PropostaItens
                     If Me._clause.JoinConditions.ContainsKey("Item_pit") Then
                         Return Me._clause.JoinConditions("Item_pit")
                     Else
-                        Dim jc As JoinCondition = New JoinCondition("Item_pit", Parameters.Item_pit, "", WhereParameter.Operand.EQ, False, Nothing, "PropostaItens")
+                        Dim jc As JoinCondition = New JoinCondition("Item_pit", Parameters.Item_pit, "", WhereParameter.Operand.Equal, False, Nothing, "PropostaItens")
                         Me._clause.AddJoinCondition(jc)
                         Return jc
                     End If
@@ -1814,7 +1814,7 @@ Public MustInherit Class _PropostaItens
                     If Me._clause.JoinConditions.ContainsKey("ValComissaoDir_pit") Then
                         Return Me._clause.JoinConditions("ValComissaoDir_pit")
                     Else
-                        Dim jc As JoinCondition = New JoinCondition("ValComissaoDir_pit", Parameters.ValComissaoDir_pit, "", WhereParameter.Operand.EQ, False, Nothing, "PropostaItens")
+                        Dim jc As JoinCondition = New JoinCondition("ValComissaoDir_pit", Parameters.ValComissaoDir_pit, "", WhereParameter.Operand.Equal, False, Nothing, "PropostaItens")
                         Me._clause.AddJoinCondition(jc)
                         Return jc
                     End If
@@ -1826,7 +1826,7 @@ Public MustInherit Class _PropostaItens
                     If Me._clause.JoinConditions.ContainsKey("PorcentComissao_pit") Then
                         Return Me._clause.JoinConditions("PorcentComissao_pit")
                     Else
-                        Dim jc As JoinCondition = New JoinCondition("PorcentComissao_pit", Parameters.PorcentComissao_pit, "", WhereParameter.Operand.EQ, False, Nothing, "PropostaItens")
+                        Dim jc As JoinCondition = New JoinCondition("PorcentComissao_pit", Parameters.PorcentComissao_pit, "", WhereParameter.Operand.Equal, False, Nothing, "PropostaItens")
                         Me._clause.AddJoinCondition(jc)
                         Return jc
                     End If
@@ -1838,7 +1838,7 @@ Public MustInherit Class _PropostaItens
                     If Me._clause.JoinConditions.ContainsKey("UnicoItemDimob_pit") Then
                         Return Me._clause.JoinConditions("UnicoItemDimob_pit")
                     Else
-                        Dim jc As JoinCondition = New JoinCondition("UnicoItemDimob_pit", Parameters.UnicoItemDimob_pit, "", WhereParameter.Operand.EQ, False, Nothing, "PropostaItens")
+                        Dim jc As JoinCondition = New JoinCondition("UnicoItemDimob_pit", Parameters.UnicoItemDimob_pit, "", WhereParameter.Operand.Equal, False, Nothing, "PropostaItens")
                         Me._clause.AddJoinCondition(jc)
                         Return jc
                     End If

@@ -1033,11 +1033,10 @@ Public MustInherit Class _Prospect
     End Class
 
     ''' <summary>
-    ''' ClassInterfaceType.None with ComClass exposes only the generated COM interface. Each
+    ''' ComClass exposes the generated COM interface. Each
     ''' property returns the column name identical to its ColumnNames constant, and the two lists
     ''' must be kept in step.
     ''' </summary>
-    <System.Runtime.InteropServices.ClassInterface(System.Runtime.InteropServices.ClassInterfaceType.None)>
     <ComClass()>
     Public Class ProspectColumnNames
         Public ReadOnly Property Num_ppt As String

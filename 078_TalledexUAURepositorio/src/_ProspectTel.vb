@@ -75,7 +75,6 @@ Public MustInherit Class _ProspectTel
 		Public Const Principal_ptl As String = "Principal_ptl"
 	End Class
 
-	<ClassInterface(ClassInterfaceType.None)> _
 	<Microsoft.VisualBasic.ComClass()> _
 	Public Class ProspectTelColumnNames
 

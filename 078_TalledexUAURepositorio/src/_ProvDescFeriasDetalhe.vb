@@ -663,7 +663,6 @@ Public MustInherit Class _ProvDescFeriasDetalhe
     ''' ColumnNames is hidden from COM, so this class exposes the same names as read-only
     ''' properties for COM callers.
     ''' </summary>
-    <ClassInterface(ClassInterfaceType.None)>
     <ComClass()>
     Public Class ProvDescFeriasDetalheColumnNames
 

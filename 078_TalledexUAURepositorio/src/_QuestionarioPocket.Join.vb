@@ -69,7 +69,7 @@ Partial Public MustInherit Class _QuestionarioPocket
 				If Me._joinparameter.JoinConditions.ContainsKey(columnName) Then
 					condition = Me._joinparameter.JoinConditions.Item(columnName)
 				Else
-					condition = New JoinCondition(columnName, ColumnParameter, "", WhereParameter.Operand.AndOperand, False, Nothing, Nothing)
+					condition = New JoinCondition(columnName, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
 					Me._joinparameter.AddJoinCondition(condition)
 				End If
 
@@ -168,7 +168,7 @@ Partial Public MustInherit Class _QuestionarioPocket
 				If Me._clause.JoinConditions.ContainsKey(ColumnNames.NumForm_qtp) Then
 					where = Me._clause.JoinConditions.Item(ColumnNames.NumForm_qtp)
 				Else
-					where = New JoinCondition(ColumnNames.NumForm_qtp, Parameters.NumForm_qtp, "", WhereParameter.Operand.AndOperand, False, Nothing, "QuestionarioPocket")
+					where = New JoinCondition(ColumnNames.NumForm_qtp, Parameters.NumForm_qtp, "", WhereParameter.Operand.Equal, False, Nothing, "QuestionarioPocket")
 					Me._clause.AddJoinCondition(where)
 				End If
 				Return where
@@ -181,7 +181,7 @@ Partial Public MustInherit Class _QuestionarioPocket
 				If Me._clause.JoinConditions.ContainsKey(ColumnNames.Identificador_qtp) Then
 					where = Me._clause.JoinConditions.Item(ColumnNames.Identificador_qtp)
 				Else
-					where = New JoinCondition(ColumnNames.Identificador_qtp, Parameters.Identificador_qtp, "", WhereParameter.Operand.AndOperand, False, Nothing, "QuestionarioPocket")
+					where = New JoinCondition(ColumnNames.Identificador_qtp, Parameters.Identificador_qtp, "", WhereParameter.Operand.Equal, False, Nothing, "QuestionarioPocket")
 					Me._clause.AddJoinCondition(where)
 				End If
 				Return where
@@ -194,7 +194,7 @@ Partial Public MustInherit Class _QuestionarioPocket
 				If Me._clause.JoinConditions.ContainsKey(ColumnNames.UsrCad_qtp) Then
 					where = Me._clause.JoinConditions.Item(ColumnNames.UsrCad_qtp)
 				Else
-					where = New JoinCondition(ColumnNames.UsrCad_qtp, Parameters.UsrCad_qtp, "", WhereParameter.Operand.AndOperand, False, Nothing, "QuestionarioPocket")
+					where = New JoinCondition(ColumnNames.UsrCad_qtp, Parameters.UsrCad_qtp, "", WhereParameter.Operand.Equal, False, Nothing, "QuestionarioPocket")
 					Me._clause.AddJoinCondition(where)
 				End If
 				Return where
@@ -207,7 +207,7 @@ Partial Public MustInherit Class _QuestionarioPocket
 				If Me._clause.JoinConditions.ContainsKey(ColumnNames.UsrResp_qtp) Then
 					where = Me._clause.JoinConditions.Item(ColumnNames.UsrResp_qtp)
 				Else
-					where = New JoinCondition(ColumnNames.UsrResp_qtp, Parameters.UsrResp_qtp, "", WhereParameter.Operand.AndOperand, False, Nothing, "QuestionarioPocket")
+					where = New JoinCondition(ColumnNames.UsrResp_qtp, Parameters.UsrResp_qtp, "", WhereParameter.Operand.Equal, False, Nothing, "QuestionarioPocket")
 					Me._clause.AddJoinCondition(where)
 				End If
 				Return where
@@ -220,7 +220,7 @@ Partial Public MustInherit Class _QuestionarioPocket
 				If Me._clause.JoinConditions.ContainsKey(ColumnNames.DataCad_qtp) Then
 					where = Me._clause.JoinConditions.Item(ColumnNames.DataCad_qtp)
 				Else
-					where = New JoinCondition(ColumnNames.DataCad_qtp, Parameters.DataCad_qtp, "", WhereParameter.Operand.AndOperand, False, Nothing, "QuestionarioPocket")
+					where = New JoinCondition(ColumnNames.DataCad_qtp, Parameters.DataCad_qtp, "", WhereParameter.Operand.Equal, False, Nothing, "QuestionarioPocket")
 					Me._clause.AddJoinCondition(where)
 				End If
 				Return where
@@ -233,7 +233,7 @@ Partial Public MustInherit Class _QuestionarioPocket
 				If Me._clause.JoinConditions.ContainsKey(ColumnNames.Obs_qtp) Then
 					where = Me._clause.JoinConditions.Item(ColumnNames.Obs_qtp)
 				Else
-					where = New JoinCondition(ColumnNames.Obs_qtp, Parameters.Obs_qtp, "", WhereParameter.Operand.AndOperand, False, Nothing, "QuestionarioPocket")
+					where = New JoinCondition(ColumnNames.Obs_qtp, Parameters.Obs_qtp, "", WhereParameter.Operand.Equal, False, Nothing, "QuestionarioPocket")
 					Me._clause.AddJoinCondition(where)
 				End If
 				Return where
@@ -246,7 +246,7 @@ Partial Public MustInherit Class _QuestionarioPocket
 				If Me._clause.JoinConditions.ContainsKey(ColumnNames.DataImportacao_qtp) Then
 					where = Me._clause.JoinConditions.Item(ColumnNames.DataImportacao_qtp)
 				Else
-					where = New JoinCondition(ColumnNames.DataImportacao_qtp, Parameters.DataImportacao_qtp, "", WhereParameter.Operand.AndOperand, False, Nothing, "QuestionarioPocket")
+					where = New JoinCondition(ColumnNames.DataImportacao_qtp, Parameters.DataImportacao_qtp, "", WhereParameter.Operand.Equal, False, Nothing, "QuestionarioPocket")
 					Me._clause.AddJoinCondition(where)
 				End If
 				Return where

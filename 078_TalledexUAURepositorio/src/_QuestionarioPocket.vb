@@ -451,7 +451,7 @@ Partial Public MustInherit Class _QuestionarioPocket
         ''' </summary>
         Public ReadOnly Property NumForm_qtp() As WhereParameter
             Get
-                Dim where As WhereParameter = New WhereParameter(ColumnNames.NumForm_qtp, Parameters.NumForm_qtp, WhereParameter.Operand.AndOperand)
+                Dim where As WhereParameter = New WhereParameter(ColumnNames.NumForm_qtp, Parameters.NumForm_qtp, WhereParameter.Operand.Equal)
                 Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
                 Return where
             End Get
@@ -459,7 +459,7 @@ Partial Public MustInherit Class _QuestionarioPocket
 
         Public ReadOnly Property Identificador_qtp() As WhereParameter
             Get
-                Dim where As WhereParameter = New WhereParameter(ColumnNames.Identificador_qtp, Parameters.Identificador_qtp, WhereParameter.Operand.AndOperand)
+                Dim where As WhereParameter = New WhereParameter(ColumnNames.Identificador_qtp, Parameters.Identificador_qtp, WhereParameter.Operand.Equal)
                 Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
                 Return where
             End Get
@@ -467,7 +467,7 @@ Partial Public MustInherit Class _QuestionarioPocket
 
         Public ReadOnly Property UsrCad_qtp() As WhereParameter
             Get
-                Dim where As WhereParameter = New WhereParameter(ColumnNames.UsrCad_qtp, Parameters.UsrCad_qtp, WhereParameter.Operand.AndOperand)
+                Dim where As WhereParameter = New WhereParameter(ColumnNames.UsrCad_qtp, Parameters.UsrCad_qtp, WhereParameter.Operand.Equal)
                 Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
                 Return where
             End Get
@@ -475,7 +475,7 @@ Partial Public MustInherit Class _QuestionarioPocket
 
         Public ReadOnly Property UsrResp_qtp() As WhereParameter
             Get
-                Dim where As WhereParameter = New WhereParameter(ColumnNames.UsrResp_qtp, Parameters.UsrResp_qtp, WhereParameter.Operand.AndOperand)
+                Dim where As WhereParameter = New WhereParameter(ColumnNames.UsrResp_qtp, Parameters.UsrResp_qtp, WhereParameter.Operand.Equal)
                 Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
                 Return where
             End Get
@@ -483,7 +483,7 @@ Partial Public MustInherit Class _QuestionarioPocket
 
         Public ReadOnly Property DataCad_qtp() As WhereParameter
             Get
-                Dim where As WhereParameter = New WhereParameter(ColumnNames.DataCad_qtp, Parameters.DataCad_qtp, WhereParameter.Operand.AndOperand)
+                Dim where As WhereParameter = New WhereParameter(ColumnNames.DataCad_qtp, Parameters.DataCad_qtp, WhereParameter.Operand.Equal)
                 Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
                 Return where
             End Get
@@ -491,7 +491,7 @@ Partial Public MustInherit Class _QuestionarioPocket
 
         Public ReadOnly Property Obs_qtp() As WhereParameter
             Get
-                Dim where As WhereParameter = New WhereParameter(ColumnNames.Obs_qtp, Parameters.Obs_qtp, WhereParameter.Operand.AndOperand)
+                Dim where As WhereParameter = New WhereParameter(ColumnNames.Obs_qtp, Parameters.Obs_qtp, WhereParameter.Operand.Equal)
                 Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
                 Return where
             End Get
@@ -499,7 +499,7 @@ Partial Public MustInherit Class _QuestionarioPocket
 
         Public ReadOnly Property DataImportacao_qtp() As WhereParameter
             Get
-                Dim where As WhereParameter = New WhereParameter(ColumnNames.DataImportacao_qtp, Parameters.DataImportacao_qtp, WhereParameter.Operand.AndOperand)
+                Dim where As WhereParameter = New WhereParameter(ColumnNames.DataImportacao_qtp, Parameters.DataImportacao_qtp, WhereParameter.Operand.Equal)
                 Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
                 Return where
             End Get

@@ -479,7 +479,6 @@ Partial Public MustInherit Class _RecebePgtoDiv
     End Class
 #End Region
 
-    <ClassInterface(ClassInterfaceType.None)> _
     <Microsoft.VisualBasic.ComClass()> _
     Partial Public Class RecebePgtoDivColumnNames
         Implements _RecebePgtoDivColumnNames

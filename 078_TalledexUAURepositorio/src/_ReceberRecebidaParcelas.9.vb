@@ -8,7 +8,6 @@ Partial Public MustInherit Class _ReceberRecebidaParcelas
 
 #Region "ReceberRecebidaParcelasColumnNames class"
 
-    <ClassInterface(ClassInterfaceType.None)> _
     <ComClass()> _
     Partial Public Class ReceberRecebidaParcelasColumnNames
 

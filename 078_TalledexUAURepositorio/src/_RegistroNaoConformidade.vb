@@ -2156,7 +2156,7 @@ Public MustInherit Class _RegistroNaoConformidade
 				Get
 					' The operand is always EqualsTo here. The parameter comes from Parameters, so
 					' its type and size match the column.
-					Dim where As Talledex.UAU.DAL.WhereParameter = New Talledex.UAU.DAL.WhereParameter(ColumnNames.Num_RNConf, Parameters.Num_RNConf, Talledex.UAU.DAL.WhereParameter.Operand.EqualsTo)
+					Dim where As Talledex.UAU.DAL.WhereParameter = New Talledex.UAU.DAL.WhereParameter(ColumnNames.Num_RNConf, Parameters.Num_RNConf, Talledex.UAU.DAL.WhereParameter.Operand.Equal)
 					' Registered under QuerySource, the table name set in the constructor.
 					Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
 					Return where
@@ -2165,7 +2165,7 @@ Public MustInherit Class _RegistroNaoConformidade
 
 			Public ReadOnly Property DtOcorrencia_RNConf() As Talledex.UAU.DAL.WhereParameter
 				Get
-					Dim where As Talledex.UAU.DAL.WhereParameter = New Talledex.UAU.DAL.WhereParameter(ColumnNames.DtOcorrencia_RNConf, Parameters.DtOcorrencia_RNConf, Talledex.UAU.DAL.WhereParameter.Operand.EqualsTo)
+					Dim where As Talledex.UAU.DAL.WhereParameter = New Talledex.UAU.DAL.WhereParameter(ColumnNames.DtOcorrencia_RNConf, Parameters.DtOcorrencia_RNConf, Talledex.UAU.DAL.WhereParameter.Operand.Equal)
 					Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
 					Return where
 				End Get
@@ -2173,7 +2173,7 @@ Public MustInherit Class _RegistroNaoConformidade
 
 			Public ReadOnly Property Local_RNConf() As Talledex.UAU.DAL.WhereParameter
 				Get
-					Dim where As Talledex.UAU.DAL.WhereParameter = New Talledex.UAU.DAL.WhereParameter(ColumnNames.Local_RNConf, Parameters.Local_RNConf, Talledex.UAU.DAL.WhereParameter.Operand.EqualsTo)
+					Dim where As Talledex.UAU.DAL.WhereParameter = New Talledex.UAU.DAL.WhereParameter(ColumnNames.Local_RNConf, Parameters.Local_RNConf, Talledex.UAU.DAL.WhereParameter.Operand.Equal)
 					Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
 					Return where
 				End Get
@@ -2181,7 +2181,7 @@ Public MustInherit Class _RegistroNaoConformidade
 
 			Public ReadOnly Property Descri_RNConf() As Talledex.UAU.DAL.WhereParameter
 				Get
-					Dim where As Talledex.UAU.DAL.WhereParameter = New Talledex.UAU.DAL.WhereParameter(ColumnNames.Descri_RNConf, Parameters.Descri_RNConf, Talledex.UAU.DAL.WhereParameter.Operand.EqualsTo)
+					Dim where As Talledex.UAU.DAL.WhereParameter = New Talledex.UAU.DAL.WhereParameter(ColumnNames.Descri_RNConf, Parameters.Descri_RNConf, Talledex.UAU.DAL.WhereParameter.Operand.Equal)
 					Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
 					Return where
 				End Get
@@ -2189,7 +2189,7 @@ Public MustInherit Class _RegistroNaoConformidade
 
 			Public ReadOnly Property Responsavel_RNConf() As Talledex.UAU.DAL.WhereParameter
 				Get
-					Dim where As Talledex.UAU.DAL.WhereParameter = New Talledex.UAU.DAL.WhereParameter(ColumnNames.Responsavel_RNConf, Parameters.Responsavel_RNConf, Talledex.UAU.DAL.WhereParameter.Operand.EqualsTo)
+					Dim where As Talledex.UAU.DAL.WhereParameter = New Talledex.UAU.DAL.WhereParameter(ColumnNames.Responsavel_RNConf, Parameters.Responsavel_RNConf, Talledex.UAU.DAL.WhereParameter.Operand.Equal)
 					Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
 					Return where
 				End Get
@@ -2197,7 +2197,7 @@ Public MustInherit Class _RegistroNaoConformidade
 
 			Public ReadOnly Property EncaminharReg_RNConf() As Talledex.UAU.DAL.WhereParameter
 				Get
-					Dim where As Talledex.UAU.DAL.WhereParameter = New Talledex.UAU.DAL.WhereParameter(ColumnNames.EncaminharReg_RNConf, Parameters.EncaminharReg_RNConf, Talledex.UAU.DAL.WhereParameter.Operand.EqualsTo)
+					Dim where As Talledex.UAU.DAL.WhereParameter = New Talledex.UAU.DAL.WhereParameter(ColumnNames.EncaminharReg_RNConf, Parameters.EncaminharReg_RNConf, Talledex.UAU.DAL.WhereParameter.Operand.Equal)
 					Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
 					Return where
 				End Get
@@ -2205,7 +2205,7 @@ Public MustInherit Class _RegistroNaoConformidade
 
 			Public ReadOnly Property Processo_RNConf() As Talledex.UAU.DAL.WhereParameter
 				Get
-					Dim where As Talledex.UAU.DAL.WhereParameter = New Talledex.UAU.DAL.WhereParameter(ColumnNames.Processo_RNConf, Parameters.Processo_RNConf, Talledex.UAU.DAL.WhereParameter.Operand.EqualsTo)
+					Dim where As Talledex.UAU.DAL.WhereParameter = New Talledex.UAU.DAL.WhereParameter(ColumnNames.Processo_RNConf, Parameters.Processo_RNConf, Talledex.UAU.DAL.WhereParameter.Operand.Equal)
 					Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
 					Return where
 				End Get
@@ -2213,7 +2213,7 @@ Public MustInherit Class _RegistroNaoConformidade
 
 			Public ReadOnly Property Onde_RNConf() As Talledex.UAU.DAL.WhereParameter
 				Get
-					Dim where As Talledex.UAU.DAL.WhereParameter = New Talledex.UAU.DAL.WhereParameter(ColumnNames.Onde_RNConf, Parameters.Onde_RNConf, Talledex.UAU.DAL.WhereParameter.Operand.EqualsTo)
+					Dim where As Talledex.UAU.DAL.WhereParameter = New Talledex.UAU.DAL.WhereParameter(ColumnNames.Onde_RNConf, Parameters.Onde_RNConf, Talledex.UAU.DAL.WhereParameter.Operand.Equal)
 					Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
 					Return where
 				End Get
@@ -2221,7 +2221,7 @@ Public MustInherit Class _RegistroNaoConformidade
 
 			Public ReadOnly Property UsrCad_RNConf() As Talledex.UAU.DAL.WhereParameter
 				Get
-					Dim where As Talledex.UAU.DAL.WhereParameter = New Talledex.UAU.DAL.WhereParameter(ColumnNames.UsrCad_RNConf, Parameters.UsrCad_RNConf, Talledex.UAU.DAL.WhereParameter.Operand.EqualsTo)
+					Dim where As Talledex.UAU.DAL.WhereParameter = New Talledex.UAU.DAL.WhereParameter(ColumnNames.UsrCad_RNConf, Parameters.UsrCad_RNConf, Talledex.UAU.DAL.WhereParameter.Operand.Equal)
 					Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
 					Return where
 				End Get
@@ -2229,7 +2229,7 @@ Public MustInherit Class _RegistroNaoConformidade
 
 			Public ReadOnly Property DtCad_RNConf() As Talledex.UAU.DAL.WhereParameter
 				Get
-					Dim where As Talledex.UAU.DAL.WhereParameter = New Talledex.UAU.DAL.WhereParameter(ColumnNames.DtCad_RNConf, Parameters.DtCad_RNConf, Talledex.UAU.DAL.WhereParameter.Operand.EqualsTo)
+					Dim where As Talledex.UAU.DAL.WhereParameter = New Talledex.UAU.DAL.WhereParameter(ColumnNames.DtCad_RNConf, Parameters.DtCad_RNConf, Talledex.UAU.DAL.WhereParameter.Operand.Equal)
 					Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
 					Return where
 				End Get
@@ -2237,7 +2237,7 @@ Public MustInherit Class _RegistroNaoConformidade
 
 			Public ReadOnly Property UsrAlt_RNConf() As Talledex.UAU.DAL.WhereParameter
 				Get
-					Dim where As Talledex.UAU.DAL.WhereParameter = New Talledex.UAU.DAL.WhereParameter(ColumnNames.UsrAlt_RNConf, Parameters.UsrAlt_RNConf, Talledex.UAU.DAL.WhereParameter.Operand.EqualsTo)
+					Dim where As Talledex.UAU.DAL.WhereParameter = New Talledex.UAU.DAL.WhereParameter(ColumnNames.UsrAlt_RNConf, Parameters.UsrAlt_RNConf, Talledex.UAU.DAL.WhereParameter.Operand.Equal)
 					Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
 					Return where
 				End Get
@@ -2245,7 +2245,7 @@ Public MustInherit Class _RegistroNaoConformidade
 
 			Public ReadOnly Property DtAlt_RNConf() As Talledex.UAU.DAL.WhereParameter
 				Get
-					Dim where As Talledex.UAU.DAL.WhereParameter = New Talledex.UAU.DAL.WhereParameter(ColumnNames.DtAlt_RNConf, Parameters.DtAlt_RNConf, Talledex.UAU.DAL.WhereParameter.Operand.EqualsTo)
+					Dim where As Talledex.UAU.DAL.WhereParameter = New Talledex.UAU.DAL.WhereParameter(ColumnNames.DtAlt_RNConf, Parameters.DtAlt_RNConf, Talledex.UAU.DAL.WhereParameter.Operand.Equal)
 					Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
 					Return where
 				End Get
@@ -2253,7 +2253,7 @@ Public MustInherit Class _RegistroNaoConformidade
 
 			Public ReadOnly Property NumRelatorio_RNConf() As Talledex.UAU.DAL.WhereParameter
 				Get
-					Dim where As Talledex.UAU.DAL.WhereParameter = New Talledex.UAU.DAL.WhereParameter(ColumnNames.NumRelatorio_RNConf, Parameters.NumRelatorio_RNConf, Talledex.UAU.DAL.WhereParameter.Operand.EqualsTo)
+					Dim where As Talledex.UAU.DAL.WhereParameter = New Talledex.UAU.DAL.WhereParameter(ColumnNames.NumRelatorio_RNConf, Parameters.NumRelatorio_RNConf, Talledex.UAU.DAL.WhereParameter.Operand.Equal)
 					Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
 					Return where
 				End Get
@@ -2261,7 +2261,7 @@ Public MustInherit Class _RegistroNaoConformidade
 
 			Public ReadOnly Property TipoApontamento_RNConf() As Talledex.UAU.DAL.WhereParameter
 				Get
-					Dim where As Talledex.UAU.DAL.WhereParameter = New Talledex.UAU.DAL.WhereParameter(ColumnNames.TipoApontamento_RNConf, Parameters.TipoApontamento_RNConf, Talledex.UAU.DAL.WhereParameter.Operand.EqualsTo)
+					Dim where As Talledex.UAU.DAL.WhereParameter = New Talledex.UAU.DAL.WhereParameter(ColumnNames.TipoApontamento_RNConf, Parameters.TipoApontamento_RNConf, Talledex.UAU.DAL.WhereParameter.Operand.Equal)
 					Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
 					Return where
 				End Get
@@ -2269,7 +2269,7 @@ Public MustInherit Class _RegistroNaoConformidade
 
 			Public ReadOnly Property CodResp_RNConf() As Talledex.UAU.DAL.WhereParameter
 				Get
-					Dim where As Talledex.UAU.DAL.WhereParameter = New Talledex.UAU.DAL.WhereParameter(ColumnNames.CodResp_RNConf, Parameters.CodResp_RNConf, Talledex.UAU.DAL.WhereParameter.Operand.EqualsTo)
+					Dim where As Talledex.UAU.DAL.WhereParameter = New Talledex.UAU.DAL.WhereParameter(ColumnNames.CodResp_RNConf, Parameters.CodResp_RNConf, Talledex.UAU.DAL.WhereParameter.Operand.Equal)
 					Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
 					Return where
 				End Get
@@ -2277,7 +2277,7 @@ Public MustInherit Class _RegistroNaoConformidade
 
 			Public ReadOnly Property Emp_RNConf() As Talledex.UAU.DAL.WhereParameter
 				Get
-					Dim where As Talledex.UAU.DAL.WhereParameter = New Talledex.UAU.DAL.WhereParameter(ColumnNames.Emp_RNConf, Parameters.Emp_RNConf, Talledex.UAU.DAL.WhereParameter.Operand.EqualsTo)
+					Dim where As Talledex.UAU.DAL.WhereParameter = New Talledex.UAU.DAL.WhereParameter(ColumnNames.Emp_RNConf, Parameters.Emp_RNConf, Talledex.UAU.DAL.WhereParameter.Operand.Equal)
 					Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
 					Return where
 				End Get
@@ -2285,7 +2285,7 @@ Public MustInherit Class _RegistroNaoConformidade
 
 			Public ReadOnly Property Anexos_RNConf() As Talledex.UAU.DAL.WhereParameter
 				Get
-					Dim where As Talledex.UAU.DAL.WhereParameter = New Talledex.UAU.DAL.WhereParameter(ColumnNames.Anexos_RNConf, Parameters.Anexos_RNConf, Talledex.UAU.DAL.WhereParameter.Operand.EqualsTo)
+					Dim where As Talledex.UAU.DAL.WhereParameter = New Talledex.UAU.DAL.WhereParameter(ColumnNames.Anexos_RNConf, Parameters.Anexos_RNConf, Talledex.UAU.DAL.WhereParameter.Operand.Equal)
 					Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
 					Return where
 				End Get
@@ -2293,7 +2293,7 @@ Public MustInherit Class _RegistroNaoConformidade
 
 			Public ReadOnly Property NumNConfPai_RnConf() As Talledex.UAU.DAL.WhereParameter
 				Get
-					Dim where As Talledex.UAU.DAL.WhereParameter = New Talledex.UAU.DAL.WhereParameter(ColumnNames.NumNConfPai_RnConf, Parameters.NumNConfPai_RnConf, Talledex.UAU.DAL.WhereParameter.Operand.EqualsTo)
+					Dim where As Talledex.UAU.DAL.WhereParameter = New Talledex.UAU.DAL.WhereParameter(ColumnNames.NumNConfPai_RnConf, Parameters.NumNConfPai_RnConf, Talledex.UAU.DAL.WhereParameter.Operand.Equal)
 					Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
 					Return where
 				End Get
@@ -2301,7 +2301,7 @@ Public MustInherit Class _RegistroNaoConformidade
 
 			Public ReadOnly Property Concluida_RNConf() As Talledex.UAU.DAL.WhereParameter
 				Get
-					Dim where As Talledex.UAU.DAL.WhereParameter = New Talledex.UAU.DAL.WhereParameter(ColumnNames.Concluida_RNConf, Parameters.Concluida_RNConf, Talledex.UAU.DAL.WhereParameter.Operand.EqualsTo)
+					Dim where As Talledex.UAU.DAL.WhereParameter = New Talledex.UAU.DAL.WhereParameter(ColumnNames.Concluida_RNConf, Parameters.Concluida_RNConf, Talledex.UAU.DAL.WhereParameter.Operand.Equal)
 					Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
 					Return where
 				End Get
@@ -2309,7 +2309,7 @@ Public MustInherit Class _RegistroNaoConformidade
 
 			Public ReadOnly Property UsrConcluiu_RNConf() As Talledex.UAU.DAL.WhereParameter
 				Get
-					Dim where As Talledex.UAU.DAL.WhereParameter = New Talledex.UAU.DAL.WhereParameter(ColumnNames.UsrConcluiu_RNConf, Parameters.UsrConcluiu_RNConf, Talledex.UAU.DAL.WhereParameter.Operand.EqualsTo)
+					Dim where As Talledex.UAU.DAL.WhereParameter = New Talledex.UAU.DAL.WhereParameter(ColumnNames.UsrConcluiu_RNConf, Parameters.UsrConcluiu_RNConf, Talledex.UAU.DAL.WhereParameter.Operand.Equal)
 					Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
 					Return where
 				End Get
@@ -2317,7 +2317,7 @@ Public MustInherit Class _RegistroNaoConformidade
 
 			Public ReadOnly Property DtConcluiu_RNConf() As Talledex.UAU.DAL.WhereParameter
 				Get
-					Dim where As Talledex.UAU.DAL.WhereParameter = New Talledex.UAU.DAL.WhereParameter(ColumnNames.DtConcluiu_RNConf, Parameters.DtConcluiu_RNConf, Talledex.UAU.DAL.WhereParameter.Operand.EqualsTo)
+					Dim where As Talledex.UAU.DAL.WhereParameter = New Talledex.UAU.DAL.WhereParameter(ColumnNames.DtConcluiu_RNConf, Parameters.DtConcluiu_RNConf, Talledex.UAU.DAL.WhereParameter.Operand.Equal)
 					Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
 					Return where
 				End Get
@@ -2325,7 +2325,7 @@ Public MustInherit Class _RegistroNaoConformidade
 
 			Public ReadOnly Property CodCateg_RNConf() As Talledex.UAU.DAL.WhereParameter
 				Get
-					Dim where As Talledex.UAU.DAL.WhereParameter = New Talledex.UAU.DAL.WhereParameter(ColumnNames.CodCateg_RNConf, Parameters.CodCateg_RNConf, Talledex.UAU.DAL.WhereParameter.Operand.EqualsTo)
+					Dim where As Talledex.UAU.DAL.WhereParameter = New Talledex.UAU.DAL.WhereParameter(ColumnNames.CodCateg_RNConf, Parameters.CodCateg_RNConf, Talledex.UAU.DAL.WhereParameter.Operand.Equal)
 					Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
 					Return where
 				End Get
@@ -2333,7 +2333,7 @@ Public MustInherit Class _RegistroNaoConformidade
 
 			Public ReadOnly Property NumVtwf_RNConf() As Talledex.UAU.DAL.WhereParameter
 				Get
-					Dim where As Talledex.UAU.DAL.WhereParameter = New Talledex.UAU.DAL.WhereParameter(ColumnNames.NumVtwf_RNConf, Parameters.NumVtwf_RNConf, Talledex.UAU.DAL.WhereParameter.Operand.EqualsTo)
+					Dim where As Talledex.UAU.DAL.WhereParameter = New Talledex.UAU.DAL.WhereParameter(ColumnNames.NumVtwf_RNConf, Parameters.NumVtwf_RNConf, Talledex.UAU.DAL.WhereParameter.Operand.Equal)
 					Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
 					Return where
 				End Get
@@ -2341,7 +2341,7 @@ Public MustInherit Class _RegistroNaoConformidade
 
 			Public ReadOnly Property Origem_RNConf() As Talledex.UAU.DAL.WhereParameter
 				Get
-					Dim where As Talledex.UAU.DAL.WhereParameter = New Talledex.UAU.DAL.WhereParameter(ColumnNames.Origem_RNConf, Parameters.Origem_RNConf, Talledex.UAU.DAL.WhereParameter.Operand.EqualsTo)
+					Dim where As Talledex.UAU.DAL.WhereParameter = New Talledex.UAU.DAL.WhereParameter(ColumnNames.Origem_RNConf, Parameters.Origem_RNConf, Talledex.UAU.DAL.WhereParameter.Operand.Equal)
 					Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
 					Return where
 				End Get
@@ -3189,7 +3189,7 @@ Public MustInherit Class _RegistroNaoConformidade
 					If Me._clause.JoinConditions.ContainsKey(ColumnNames.Num_RNConf) Then
 						where = Me._clause.JoinConditions(ColumnNames.Num_RNConf)
 					Else
-						where = New Talledex.UAU.DAL.JoinCondition(ColumnNames.Num_RNConf, Parameters.Num_RNConf, "", Talledex.UAU.DAL.WhereParameter.Operand.EqualsTo, False, Nothing, "RegistroNaoConformidade")
+						where = New Talledex.UAU.DAL.JoinCondition(ColumnNames.Num_RNConf, Parameters.Num_RNConf, "", Talledex.UAU.DAL.WhereParameter.Operand.Equal, False, Nothing, "RegistroNaoConformidade")
 						Me._clause.AddJoinCondition(where)
 					End If
 					Return where
@@ -3202,7 +3202,7 @@ Public MustInherit Class _RegistroNaoConformidade
 					If Me._clause.JoinConditions.ContainsKey(ColumnNames.DtOcorrencia_RNConf) Then
 						where = Me._clause.JoinConditions(ColumnNames.DtOcorrencia_RNConf)
 					Else
-						where = New Talledex.UAU.DAL.JoinCondition(ColumnNames.DtOcorrencia_RNConf, Parameters.DtOcorrencia_RNConf, "", Talledex.UAU.DAL.WhereParameter.Operand.EqualsTo, False, Nothing, "RegistroNaoConformidade")
+						where = New Talledex.UAU.DAL.JoinCondition(ColumnNames.DtOcorrencia_RNConf, Parameters.DtOcorrencia_RNConf, "", Talledex.UAU.DAL.WhereParameter.Operand.Equal, False, Nothing, "RegistroNaoConformidade")
 						Me._clause.AddJoinCondition(where)
 					End If
 					Return where
@@ -3215,7 +3215,7 @@ Public MustInherit Class _RegistroNaoConformidade
 					If Me._clause.JoinConditions.ContainsKey(ColumnNames.Local_RNConf) Then
 						where = Me._clause.JoinConditions(ColumnNames.Local_RNConf)
 					Else
-						where = New Talledex.UAU.DAL.JoinCondition(ColumnNames.Local_RNConf, Parameters.Local_RNConf, "", Talledex.UAU.DAL.WhereParameter.Operand.EqualsTo, False, Nothing, "RegistroNaoConformidade")
+						where = New Talledex.UAU.DAL.JoinCondition(ColumnNames.Local_RNConf, Parameters.Local_RNConf, "", Talledex.UAU.DAL.WhereParameter.Operand.Equal, False, Nothing, "RegistroNaoConformidade")
 						Me._clause.AddJoinCondition(where)
 					End If
 					Return where
@@ -3228,7 +3228,7 @@ Public MustInherit Class _RegistroNaoConformidade
 					If Me._clause.JoinConditions.ContainsKey(ColumnNames.Descri_RNConf) Then
 						where = Me._clause.JoinConditions(ColumnNames.Descri_RNConf)
 					Else
-						where = New Talledex.UAU.DAL.JoinCondition(ColumnNames.Descri_RNConf, Parameters.Descri_RNConf, "", Talledex.UAU.DAL.WhereParameter.Operand.EqualsTo, False, Nothing, "RegistroNaoConformidade")
+						where = New Talledex.UAU.DAL.JoinCondition(ColumnNames.Descri_RNConf, Parameters.Descri_RNConf, "", Talledex.UAU.DAL.WhereParameter.Operand.Equal, False, Nothing, "RegistroNaoConformidade")
 						Me._clause.AddJoinCondition(where)
 					End If
 					Return where
@@ -3241,7 +3241,7 @@ Public MustInherit Class _RegistroNaoConformidade
 					If Me._clause.JoinConditions.ContainsKey(ColumnNames.Responsavel_RNConf) Then
 						where = Me._clause.JoinConditions(ColumnNames.Responsavel_RNConf)
 					Else
-						where = New Talledex.UAU.DAL.JoinCondition(ColumnNames.Responsavel_RNConf, Parameters.Responsavel_RNConf, "", Talledex.UAU.DAL.WhereParameter.Operand.EqualsTo, False, Nothing, "RegistroNaoConformidade")
+						where = New Talledex.UAU.DAL.JoinCondition(ColumnNames.Responsavel_RNConf, Parameters.Responsavel_RNConf, "", Talledex.UAU.DAL.WhereParameter.Operand.Equal, False, Nothing, "RegistroNaoConformidade")
 						Me._clause.AddJoinCondition(where)
 					End If
 					Return where
@@ -3254,7 +3254,7 @@ Public MustInherit Class _RegistroNaoConformidade
 					If Me._clause.JoinConditions.ContainsKey(ColumnNames.EncaminharReg_RNConf) Then
 						where = Me._clause.JoinConditions(ColumnNames.EncaminharReg_RNConf)
 					Else
-						where = New Talledex.UAU.DAL.JoinCondition(ColumnNames.EncaminharReg_RNConf, Parameters.EncaminharReg_RNConf, "", Talledex.UAU.DAL.WhereParameter.Operand.EqualsTo, False, Nothing, "RegistroNaoConformidade")
+						where = New Talledex.UAU.DAL.JoinCondition(ColumnNames.EncaminharReg_RNConf, Parameters.EncaminharReg_RNConf, "", Talledex.UAU.DAL.WhereParameter.Operand.Equal, False, Nothing, "RegistroNaoConformidade")
 						Me._clause.AddJoinCondition(where)
 					End If
 					Return where
@@ -3267,7 +3267,7 @@ Public MustInherit Class _RegistroNaoConformidade
 					If Me._clause.JoinConditions.ContainsKey(ColumnNames.Processo_RNConf) Then
 						where = Me._clause.JoinConditions(ColumnNames.Processo_RNConf)
 					Else
-						where = New Talledex.UAU.DAL.JoinCondition(ColumnNames.Processo_RNConf, Parameters.Processo_RNConf, "", Talledex.UAU.DAL.WhereParameter.Operand.EqualsTo, False, Nothing, "RegistroNaoConformidade")
+						where = New Talledex.UAU.DAL.JoinCondition(ColumnNames.Processo_RNConf, Parameters.Processo_RNConf, "", Talledex.UAU.DAL.WhereParameter.Operand.Equal, False, Nothing, "RegistroNaoConformidade")
 						Me._clause.AddJoinCondition(where)
 					End If
 					Return where
@@ -3280,7 +3280,7 @@ Public MustInherit Class _RegistroNaoConformidade
 					If Me._clause.JoinConditions.ContainsKey(ColumnNames.Onde_RNConf) Then
 						where = Me._clause.JoinConditions(ColumnNames.Onde_RNConf)
 					Else
-						where = New Talledex.UAU.DAL.JoinCondition(ColumnNames.Onde_RNConf, Parameters.Onde_RNConf, "", Talledex.UAU.DAL.WhereParameter.Operand.EqualsTo, False, Nothing, "RegistroNaoConformidade")
+						where = New Talledex.UAU.DAL.JoinCondition(ColumnNames.Onde_RNConf, Parameters.Onde_RNConf, "", Talledex.UAU.DAL.WhereParameter.Operand.Equal, False, Nothing, "RegistroNaoConformidade")
 						Me._clause.AddJoinCondition(where)
 					End If
 					Return where
@@ -3293,7 +3293,7 @@ Public MustInherit Class _RegistroNaoConformidade
 					If Me._clause.JoinConditions.ContainsKey(ColumnNames.UsrCad_RNConf) Then
 						where = Me._clause.JoinConditions(ColumnNames.UsrCad_RNConf)
 					Else
-						where = New Talledex.UAU.DAL.JoinCondition(ColumnNames.UsrCad_RNConf, Parameters.UsrCad_RNConf, "", Talledex.UAU.DAL.WhereParameter.Operand.EqualsTo, False, Nothing, "RegistroNaoConformidade")
+						where = New Talledex.UAU.DAL.JoinCondition(ColumnNames.UsrCad_RNConf, Parameters.UsrCad_RNConf, "", Talledex.UAU.DAL.WhereParameter.Operand.Equal, False, Nothing, "RegistroNaoConformidade")
 						Me._clause.AddJoinCondition(where)
 					End If
 					Return where
@@ -3306,7 +3306,7 @@ Public MustInherit Class _RegistroNaoConformidade
 					If Me._clause.JoinConditions.ContainsKey(ColumnNames.DtCad_RNConf) Then
 						where = Me._clause.JoinConditions(ColumnNames.DtCad_RNConf)
 					Else
-						where = New Talledex.UAU.DAL.JoinCondition(ColumnNames.DtCad_RNConf, Parameters.DtCad_RNConf, "", Talledex.UAU.DAL.WhereParameter.Operand.EqualsTo, False, Nothing, "RegistroNaoConformidade")
+						where = New Talledex.UAU.DAL.JoinCondition(ColumnNames.DtCad_RNConf, Parameters.DtCad_RNConf, "", Talledex.UAU.DAL.WhereParameter.Operand.Equal, False, Nothing, "RegistroNaoConformidade")
 						Me._clause.AddJoinCondition(where)
 					End If
 					Return where
@@ -3319,7 +3319,7 @@ Public MustInherit Class _RegistroNaoConformidade
 					If Me._clause.JoinConditions.ContainsKey(ColumnNames.UsrAlt_RNConf) Then
 						where = Me._clause.JoinConditions(ColumnNames.UsrAlt_RNConf)
 					Else
-						where = New Talledex.UAU.DAL.JoinCondition(ColumnNames.UsrAlt_RNConf, Parameters.UsrAlt_RNConf, "", Talledex.UAU.DAL.WhereParameter.Operand.EqualsTo, False, Nothing, "RegistroNaoConformidade")
+						where = New Talledex.UAU.DAL.JoinCondition(ColumnNames.UsrAlt_RNConf, Parameters.UsrAlt_RNConf, "", Talledex.UAU.DAL.WhereParameter.Operand.Equal, False, Nothing, "RegistroNaoConformidade")
 						Me._clause.AddJoinCondition(where)
 					End If
 					Return where
@@ -3332,7 +3332,7 @@ Public MustInherit Class _RegistroNaoConformidade
 					If Me._clause.JoinConditions.ContainsKey(ColumnNames.DtAlt_RNConf) Then
 						where = Me._clause.JoinConditions(ColumnNames.DtAlt_RNConf)
 					Else
-						where = New Talledex.UAU.DAL.JoinCondition(ColumnNames.DtAlt_RNConf, Parameters.DtAlt_RNConf, "", Talledex.UAU.DAL.WhereParameter.Operand.EqualsTo, False, Nothing, "RegistroNaoConformidade")
+						where = New Talledex.UAU.DAL.JoinCondition(ColumnNames.DtAlt_RNConf, Parameters.DtAlt_RNConf, "", Talledex.UAU.DAL.WhereParameter.Operand.Equal, False, Nothing, "RegistroNaoConformidade")
 						Me._clause.AddJoinCondition(where)
 					End If
 					Return where
@@ -3345,7 +3345,7 @@ Public MustInherit Class _RegistroNaoConformidade
 					If Me._clause.JoinConditions.ContainsKey(ColumnNames.NumRelatorio_RNConf) Then
 						where = Me._clause.JoinConditions(ColumnNames.NumRelatorio_RNConf)
 					Else
-						where = New Talledex.UAU.DAL.JoinCondition(ColumnNames.NumRelatorio_RNConf, Parameters.NumRelatorio_RNConf, "", Talledex.UAU.DAL.WhereParameter.Operand.EqualsTo, False, Nothing, "RegistroNaoConformidade")
+						where = New Talledex.UAU.DAL.JoinCondition(ColumnNames.NumRelatorio_RNConf, Parameters.NumRelatorio_RNConf, "", Talledex.UAU.DAL.WhereParameter.Operand.Equal, False, Nothing, "RegistroNaoConformidade")
 						Me._clause.AddJoinCondition(where)
 					End If
 					Return where
@@ -3358,7 +3358,7 @@ Public MustInherit Class _RegistroNaoConformidade
 					If Me._clause.JoinConditions.ContainsKey(ColumnNames.TipoApontamento_RNConf) Then
 						where = Me._clause.JoinConditions(ColumnNames.TipoApontamento_RNConf)
 					Else
-						where = New Talledex.UAU.DAL.JoinCondition(ColumnNames.TipoApontamento_RNConf, Parameters.TipoApontamento_RNConf, "", Talledex.UAU.DAL.WhereParameter.Operand.EqualsTo, False, Nothing, "RegistroNaoConformidade")
+						where = New Talledex.UAU.DAL.JoinCondition(ColumnNames.TipoApontamento_RNConf, Parameters.TipoApontamento_RNConf, "", Talledex.UAU.DAL.WhereParameter.Operand.Equal, False, Nothing, "RegistroNaoConformidade")
 						Me._clause.AddJoinCondition(where)
 					End If
 					Return where
@@ -3371,7 +3371,7 @@ Public MustInherit Class _RegistroNaoConformidade
 					If Me._clause.JoinConditions.ContainsKey(ColumnNames.CodResp_RNConf) Then
 						where = Me._clause.JoinConditions(ColumnNames.CodResp_RNConf)
 					Else
-						where = New Talledex.UAU.DAL.JoinCondition(ColumnNames.CodResp_RNConf, Parameters.CodResp_RNConf, "", Talledex.UAU.DAL.WhereParameter.Operand.EqualsTo, False, Nothing, "RegistroNaoConformidade")
+						where = New Talledex.UAU.DAL.JoinCondition(ColumnNames.CodResp_RNConf, Parameters.CodResp_RNConf, "", Talledex.UAU.DAL.WhereParameter.Operand.Equal, False, Nothing, "RegistroNaoConformidade")
 						Me._clause.AddJoinCondition(where)
 					End If
 					Return where
@@ -3384,7 +3384,7 @@ Public MustInherit Class _RegistroNaoConformidade
 					If Me._clause.JoinConditions.ContainsKey(ColumnNames.Emp_RNConf) Then
 						where = Me._clause.JoinConditions(ColumnNames.Emp_RNConf)
 					Else
-						where = New Talledex.UAU.DAL.JoinCondition(ColumnNames.Emp_RNConf, Parameters.Emp_RNConf, "", Talledex.UAU.DAL.WhereParameter.Operand.EqualsTo, False, Nothing, "RegistroNaoConformidade")
+						where = New Talledex.UAU.DAL.JoinCondition(ColumnNames.Emp_RNConf, Parameters.Emp_RNConf, "", Talledex.UAU.DAL.WhereParameter.Operand.Equal, False, Nothing, "RegistroNaoConformidade")
 						Me._clause.AddJoinCondition(where)
 					End If
 					Return where
@@ -3397,7 +3397,7 @@ Public MustInherit Class _RegistroNaoConformidade
 					If Me._clause.JoinConditions.ContainsKey(ColumnNames.Anexos_RNConf) Then
 						where = Me._clause.JoinConditions(ColumnNames.Anexos_RNConf)
 					Else
-						where = New Talledex.UAU.DAL.JoinCondition(ColumnNames.Anexos_RNConf, Parameters.Anexos_RNConf, "", Talledex.UAU.DAL.WhereParameter.Operand.EqualsTo, False, Nothing, "RegistroNaoConformidade")
+						where = New Talledex.UAU.DAL.JoinCondition(ColumnNames.Anexos_RNConf, Parameters.Anexos_RNConf, "", Talledex.UAU.DAL.WhereParameter.Operand.Equal, False, Nothing, "RegistroNaoConformidade")
 						Me._clause.AddJoinCondition(where)
 					End If
 					Return where
@@ -3410,7 +3410,7 @@ Public MustInherit Class _RegistroNaoConformidade
 					If Me._clause.JoinConditions.ContainsKey(ColumnNames.NumNConfPai_RnConf) Then
 						where = Me._clause.JoinConditions(ColumnNames.NumNConfPai_RnConf)
 					Else
-						where = New Talledex.UAU.DAL.JoinCondition(ColumnNames.NumNConfPai_RnConf, Parameters.NumNConfPai_RnConf, "", Talledex.UAU.DAL.WhereParameter.Operand.EqualsTo, False, Nothing, "RegistroNaoConformidade")
+						where = New Talledex.UAU.DAL.JoinCondition(ColumnNames.NumNConfPai_RnConf, Parameters.NumNConfPai_RnConf, "", Talledex.UAU.DAL.WhereParameter.Operand.Equal, False, Nothing, "RegistroNaoConformidade")
 						Me._clause.AddJoinCondition(where)
 					End If
 					Return where
@@ -3423,7 +3423,7 @@ Public MustInherit Class _RegistroNaoConformidade
 					If Me._clause.JoinConditions.ContainsKey(ColumnNames.Concluida_RNConf) Then
 						where = Me._clause.JoinConditions(ColumnNames.Concluida_RNConf)
 					Else
-						where = New Talledex.UAU.DAL.JoinCondition(ColumnNames.Concluida_RNConf, Parameters.Concluida_RNConf, "", Talledex.UAU.DAL.WhereParameter.Operand.EqualsTo, False, Nothing, "RegistroNaoConformidade")
+						where = New Talledex.UAU.DAL.JoinCondition(ColumnNames.Concluida_RNConf, Parameters.Concluida_RNConf, "", Talledex.UAU.DAL.WhereParameter.Operand.Equal, False, Nothing, "RegistroNaoConformidade")
 						Me._clause.AddJoinCondition(where)
 					End If
 					Return where
@@ -3436,7 +3436,7 @@ Public MustInherit Class _RegistroNaoConformidade
 					If Me._clause.JoinConditions.ContainsKey(ColumnNames.UsrConcluiu_RNConf) Then
 						where = Me._clause.JoinConditions(ColumnNames.UsrConcluiu_RNConf)
 					Else
-						where = New Talledex.UAU.DAL.JoinCondition(ColumnNames.UsrConcluiu_RNConf, Parameters.UsrConcluiu_RNConf, "", Talledex.UAU.DAL.WhereParameter.Operand.EqualsTo, False, Nothing, "RegistroNaoConformidade")
+						where = New Talledex.UAU.DAL.JoinCondition(ColumnNames.UsrConcluiu_RNConf, Parameters.UsrConcluiu_RNConf, "", Talledex.UAU.DAL.WhereParameter.Operand.Equal, False, Nothing, "RegistroNaoConformidade")
 						Me._clause.AddJoinCondition(where)
 					End If
 					Return where
@@ -3449,7 +3449,7 @@ Public MustInherit Class _RegistroNaoConformidade
 					If Me._clause.JoinConditions.ContainsKey(ColumnNames.DtConcluiu_RNConf) Then
 						where = Me._clause.JoinConditions(ColumnNames.DtConcluiu_RNConf)
 					Else
-						where = New Talledex.UAU.DAL.JoinCondition(ColumnNames.DtConcluiu_RNConf, Parameters.DtConcluiu_RNConf, "", Talledex.UAU.DAL.WhereParameter.Operand.EqualsTo, False, Nothing, "RegistroNaoConformidade")
+						where = New Talledex.UAU.DAL.JoinCondition(ColumnNames.DtConcluiu_RNConf, Parameters.DtConcluiu_RNConf, "", Talledex.UAU.DAL.WhereParameter.Operand.Equal, False, Nothing, "RegistroNaoConformidade")
 						Me._clause.AddJoinCondition(where)
 					End If
 					Return where
@@ -3462,7 +3462,7 @@ Public MustInherit Class _RegistroNaoConformidade
 					If Me._clause.JoinConditions.ContainsKey(ColumnNames.CodCateg_RNConf) Then
 						where = Me._clause.JoinConditions(ColumnNames.CodCateg_RNConf)
 					Else
-						where = New Talledex.UAU.DAL.JoinCondition(ColumnNames.CodCateg_RNConf, Parameters.CodCateg_RNConf, "", Talledex.UAU.DAL.WhereParameter.Operand.EqualsTo, False, Nothing, "RegistroNaoConformidade")
+						where = New Talledex.UAU.DAL.JoinCondition(ColumnNames.CodCateg_RNConf, Parameters.CodCateg_RNConf, "", Talledex.UAU.DAL.WhereParameter.Operand.Equal, False, Nothing, "RegistroNaoConformidade")
 						Me._clause.AddJoinCondition(where)
 					End If
 					Return where
@@ -3475,7 +3475,7 @@ Public MustInherit Class _RegistroNaoConformidade
 					If Me._clause.JoinConditions.ContainsKey(ColumnNames.NumVtwf_RNConf) Then
 						where = Me._clause.JoinConditions(ColumnNames.NumVtwf_RNConf)
 					Else
-						where = New Talledex.UAU.DAL.JoinCondition(ColumnNames.NumVtwf_RNConf, Parameters.NumVtwf_RNConf, "", Talledex.UAU.DAL.WhereParameter.Operand.EqualsTo, False, Nothing, "RegistroNaoConformidade")
+						where = New Talledex.UAU.DAL.JoinCondition(ColumnNames.NumVtwf_RNConf, Parameters.NumVtwf_RNConf, "", Talledex.UAU.DAL.WhereParameter.Operand.Equal, False, Nothing, "RegistroNaoConformidade")
 						Me._clause.AddJoinCondition(where)
 					End If
 					Return where
@@ -3488,7 +3488,7 @@ Public MustInherit Class _RegistroNaoConformidade
 					If Me._clause.JoinConditions.ContainsKey(ColumnNames.Origem_RNConf) Then
 						where = Me._clause.JoinConditions(ColumnNames.Origem_RNConf)
 					Else
-						where = New Talledex.UAU.DAL.JoinCondition(ColumnNames.Origem_RNConf, Parameters.Origem_RNConf, "", Talledex.UAU.DAL.WhereParameter.Operand.EqualsTo, False, Nothing, "RegistroNaoConformidade")
+						where = New Talledex.UAU.DAL.JoinCondition(ColumnNames.Origem_RNConf, Parameters.Origem_RNConf, "", Talledex.UAU.DAL.WhereParameter.Operand.Equal, False, Nothing, "RegistroNaoConformidade")
 						Me._clause.AddJoinCondition(where)
 					End If
 					Return where

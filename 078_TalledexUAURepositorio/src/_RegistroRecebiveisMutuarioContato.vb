@@ -1406,7 +1406,6 @@ Public MustInherit Class _RegistroRecebiveisMutuarioContato
 	''' COM-exposed copy of the ColumnNames constants, returned by ColumnNamesCOM. Its values must
 	''' stay equal to ColumnNames.
 	''' </summary>
-	<ClassInterface(ClassInterfaceType.None)>
 	<ComClass()>
 	Public Class RegistroRecebiveisMutuarioContatoColumnNames
 

@@ -935,7 +935,7 @@ Public MustInherit Class _RelAdmObraProc
 
             Public ReadOnly Property Empresa_RelProc() As WhereParameter
                 Get
-                    Dim where As WhereParameter = New WhereParameter(ColumnNames.Empresa_RelProc, Parameters.Empresa_RelProc, WhereParameter.Operand.Equal_)
+                    Dim where As WhereParameter = New WhereParameter(ColumnNames.Empresa_RelProc, Parameters.Empresa_RelProc, WhereParameter.Operand.Equal)
                     ' Registered under the entity's QuerySource, so the column is matched against
                     ' this table.
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
@@ -945,7 +945,7 @@ Public MustInherit Class _RelAdmObraProc
 
             Public ReadOnly Property ObraProc_RelProc() As WhereParameter
                 Get
-                    Dim where As WhereParameter = New WhereParameter(ColumnNames.ObraProc_RelProc, Parameters.ObraProc_RelProc, WhereParameter.Operand.Equal_)
+                    Dim where As WhereParameter = New WhereParameter(ColumnNames.ObraProc_RelProc, Parameters.ObraProc_RelProc, WhereParameter.Operand.Equal)
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
                     Return where
                 End Get
@@ -953,7 +953,7 @@ Public MustInherit Class _RelAdmObraProc
 
             Public ReadOnly Property NumProc_RelProc() As WhereParameter
                 Get
-                    Dim where As WhereParameter = New WhereParameter(ColumnNames.NumProc_RelProc, Parameters.NumProc_RelProc, WhereParameter.Operand.Equal_)
+                    Dim where As WhereParameter = New WhereParameter(ColumnNames.NumProc_RelProc, Parameters.NumProc_RelProc, WhereParameter.Operand.Equal)
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
                     Return where
                 End Get
@@ -961,7 +961,7 @@ Public MustInherit Class _RelAdmObraProc
 
             Public ReadOnly Property NumParc_RelProc() As WhereParameter
                 Get
-                    Dim where As WhereParameter = New WhereParameter(ColumnNames.NumParc_RelProc, Parameters.NumParc_RelProc, WhereParameter.Operand.Equal_)
+                    Dim where As WhereParameter = New WhereParameter(ColumnNames.NumParc_RelProc, Parameters.NumParc_RelProc, WhereParameter.Operand.Equal)
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
                     Return where
                 End Get
@@ -969,7 +969,7 @@ Public MustInherit Class _RelAdmObraProc
 
             Public ReadOnly Property NumNfe_RelProc() As WhereParameter
                 Get
-                    Dim where As WhereParameter = New WhereParameter(ColumnNames.NumNfe_RelProc, Parameters.NumNfe_RelProc, WhereParameter.Operand.Equal_)
+                    Dim where As WhereParameter = New WhereParameter(ColumnNames.NumNfe_RelProc, Parameters.NumNfe_RelProc, WhereParameter.Operand.Equal)
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
                     Return where
                 End Get
@@ -977,7 +977,7 @@ Public MustInherit Class _RelAdmObraProc
 
             Public ReadOnly Property ObraRelAdm_RelProc() As WhereParameter
                 Get
-                    Dim where As WhereParameter = New WhereParameter(ColumnNames.ObraRelAdm_RelProc, Parameters.ObraRelAdm_RelProc, WhereParameter.Operand.Equal_)
+                    Dim where As WhereParameter = New WhereParameter(ColumnNames.ObraRelAdm_RelProc, Parameters.ObraRelAdm_RelProc, WhereParameter.Operand.Equal)
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
                     Return where
                 End Get
@@ -985,7 +985,7 @@ Public MustInherit Class _RelAdmObraProc
 
             Public ReadOnly Property NumRelAdm_RelProc() As WhereParameter
                 Get
-                    Dim where As WhereParameter = New WhereParameter(ColumnNames.NumRelAdm_RelProc, Parameters.NumRelAdm_RelProc, WhereParameter.Operand.Equal_)
+                    Dim where As WhereParameter = New WhereParameter(ColumnNames.NumRelAdm_RelProc, Parameters.NumRelAdm_RelProc, WhereParameter.Operand.Equal)
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
                     Return where
                 End Get
@@ -1243,7 +1243,7 @@ Public MustInherit Class _RelAdmObraProc
             If Me._joinparameter.JoinConditions.ContainsKey(Col) Then
                 jc = Me._joinparameter.JoinConditions(Col)
             Else
-                jc = New JoinCondition(Col, ColumnParameter, "", WhereParameter.Operand.Equal_, False, Nothing, Nothing)
+                jc = New JoinCondition(Col, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
                 Me._joinparameter.AddJoinCondition(jc)
             End If
             Return jc
@@ -1339,7 +1339,7 @@ Public MustInherit Class _RelAdmObraProc
                     If Me._clause.JoinConditions.ContainsKey(ColumnNames.Empresa_RelProc) Then
                         where = Me._clause.JoinConditions(ColumnNames.Empresa_RelProc)
                     Else
-                        where = New JoinCondition(ColumnNames.Empresa_RelProc, Parameters.Empresa_RelProc, "", WhereParameter.Operand.Equal_, False, Nothing, "RelAdmObraProc")
+                        where = New JoinCondition(ColumnNames.Empresa_RelProc, Parameters.Empresa_RelProc, "", WhereParameter.Operand.Equal, False, Nothing, "RelAdmObraProc")
                         Me._clause.AddJoinCondition(where)
                     End If
                     Return where
@@ -1352,7 +1352,7 @@ Public MustInherit Class _RelAdmObraProc
                     If Me._clause.JoinConditions.ContainsKey(ColumnNames.ObraProc_RelProc) Then
                         where = Me._clause.JoinConditions(ColumnNames.ObraProc_RelProc)
                     Else
-                        where = New JoinCondition(ColumnNames.ObraProc_RelProc, Parameters.ObraProc_RelProc, "", WhereParameter.Operand.Equal_, False, Nothing, "RelAdmObraProc")
+                        where = New JoinCondition(ColumnNames.ObraProc_RelProc, Parameters.ObraProc_RelProc, "", WhereParameter.Operand.Equal, False, Nothing, "RelAdmObraProc")
                         Me._clause.AddJoinCondition(where)
                     End If
                     Return where
@@ -1365,7 +1365,7 @@ Public MustInherit Class _RelAdmObraProc
                     If Me._clause.JoinConditions.ContainsKey(ColumnNames.NumProc_RelProc) Then
                         where = Me._clause.JoinConditions(ColumnNames.NumProc_RelProc)
                     Else
-                        where = New JoinCondition(ColumnNames.NumProc_RelProc, Parameters.NumProc_RelProc, "", WhereParameter.Operand.Equal_, False, Nothing, "RelAdmObraProc")
+                        where = New JoinCondition(ColumnNames.NumProc_RelProc, Parameters.NumProc_RelProc, "", WhereParameter.Operand.Equal, False, Nothing, "RelAdmObraProc")
                         Me._clause.AddJoinCondition(where)
                     End If
                     Return where
@@ -1378,7 +1378,7 @@ Public MustInherit Class _RelAdmObraProc
                     If Me._clause.JoinConditions.ContainsKey(ColumnNames.NumParc_RelProc) Then
                         where = Me._clause.JoinConditions(ColumnNames.NumParc_RelProc)
                     Else
-                        where = New JoinCondition(ColumnNames.NumParc_RelProc, Parameters.NumParc_RelProc, "", WhereParameter.Operand.Equal_, False, Nothing, "RelAdmObraProc")
+                        where = New JoinCondition(ColumnNames.NumParc_RelProc, Parameters.NumParc_RelProc, "", WhereParameter.Operand.Equal, False, Nothing, "RelAdmObraProc")
                         Me._clause.AddJoinCondition(where)
                     End If
                     Return where
@@ -1391,7 +1391,7 @@ Public MustInherit Class _RelAdmObraProc
                     If Me._clause.JoinConditions.ContainsKey(ColumnNames.NumNfe_RelProc) Then
                         where = Me._clause.JoinConditions(ColumnNames.NumNfe_RelProc)
                     Else
-                        where = New JoinCondition(ColumnNames.NumNfe_RelProc, Parameters.NumNfe_RelProc, "", WhereParameter.Operand.Equal_, False, Nothing, "RelAdmObraProc")
+                        where = New JoinCondition(ColumnNames.NumNfe_RelProc, Parameters.NumNfe_RelProc, "", WhereParameter.Operand.Equal, False, Nothing, "RelAdmObraProc")
                         Me._clause.AddJoinCondition(where)
                     End If
                     Return where
@@ -1404,7 +1404,7 @@ Public MustInherit Class _RelAdmObraProc
                     If Me._clause.JoinConditions.ContainsKey(ColumnNames.ObraRelAdm_RelProc) Then
                         where = Me._clause.JoinConditions(ColumnNames.ObraRelAdm_RelProc)
                     Else
-                        where = New JoinCondition(ColumnNames.ObraRelAdm_RelProc, Parameters.ObraRelAdm_RelProc, "", WhereParameter.Operand.Equal_, False, Nothing, "RelAdmObraProc")
+                        where = New JoinCondition(ColumnNames.ObraRelAdm_RelProc, Parameters.ObraRelAdm_RelProc, "", WhereParameter.Operand.Equal, False, Nothing, "RelAdmObraProc")
                         Me._clause.AddJoinCondition(where)
                     End If
                     Return where
@@ -1417,7 +1417,7 @@ Public MustInherit Class _RelAdmObraProc
                     If Me._clause.JoinConditions.ContainsKey(ColumnNames.NumRelAdm_RelProc) Then
                         where = Me._clause.JoinConditions(ColumnNames.NumRelAdm_RelProc)
                     Else
-                        where = New JoinCondition(ColumnNames.NumRelAdm_RelProc, Parameters.NumRelAdm_RelProc, "", WhereParameter.Operand.Equal_, False, Nothing, "RelAdmObraProc")
+                        where = New JoinCondition(ColumnNames.NumRelAdm_RelProc, Parameters.NumRelAdm_RelProc, "", WhereParameter.Operand.Equal, False, Nothing, "RelAdmObraProc")
                         Me._clause.AddJoinCondition(where)
                     End If
                     Return where

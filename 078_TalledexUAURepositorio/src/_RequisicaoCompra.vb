@@ -776,9 +776,8 @@ Public MustInherit Class _RequisicaoCompra
 
   ''' <summary>
   ''' COM-facing copy of ColumnNames, where each property returns the matching constant.
-  ''' ClassInterfaceType.None leaves the interface exposed to COM to ComClass.
+  ''' ComClass builds the interface exposed to COM.
   ''' </summary>
-  <ClassInterface(ClassInterfaceType.None)> _
   <Microsoft.VisualBasic.ComClass()> _
   Public Class RequisicaoCompraColumnNames
 

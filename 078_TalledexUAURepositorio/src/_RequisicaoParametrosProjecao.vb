@@ -882,10 +882,9 @@ Public MustInherit Class _RequisicaoParametrosProjecao
     End Class
 
     ''' <summary>
-    ''' With ClassInterfaceType.None and ComClass, COM clients see only the interface that ComClass
+    ''' COM clients see the interface that ComClass
     ''' generates. The other nested classes are hidden from COM.
     ''' </summary>
-    <System.Runtime.InteropServices.ClassInterface(System.Runtime.InteropServices.ClassInterfaceType.None)>
     <Microsoft.VisualBasic.ComClass()>
     Public Class RequisicaoParametrosProjecaoColumnNames
 

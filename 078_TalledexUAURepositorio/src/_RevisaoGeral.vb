@@ -875,7 +875,6 @@ Public MustInherit Class _RevisaoGeral
 	''' Instance properties over the ColumnNames constants, for COM callers that cannot see
 	''' shared Const members.
 	''' </summary>
-	<System.Runtime.InteropServices.ClassInterface(System.Runtime.InteropServices.ClassInterfaceType.None)>
 	<ComClass()>
 	Public Class RevisaoGeralColumnNames
 

@@ -589,7 +589,7 @@ Public MustInherit Class _SPEDPisCofinsObraReceita
 						' Each read of a TearOff property adds one more equality condition to the
 						' query. Read it again to get a second condition on the same column, for
 						' example a range.
-						Dim parametro As WhereParameter = New WhereParameter(ColumnNames.Empresa_spor, Parameters.Empresa_spor, WhereParameter.Operand.EQ)
+						Dim parametro As WhereParameter = New WhereParameter(ColumnNames.Empresa_spor, Parameters.Empresa_spor, WhereParameter.Operand.Equal)
 						Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, parametro)
 						Return parametro
 					End Get
@@ -598,7 +598,7 @@ Public MustInherit Class _SPEDPisCofinsObraReceita
 				
 				Public ReadOnly Property Obra_spor() As WhereParameter
 					Get
-						Dim parametro As WhereParameter = New WhereParameter(ColumnNames.Obra_spor, Parameters.Obra_spor, WhereParameter.Operand.EQ)
+						Dim parametro As WhereParameter = New WhereParameter(ColumnNames.Obra_spor, Parameters.Obra_spor, WhereParameter.Operand.Equal)
 						Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, parametro)
 						Return parametro
 					End Get
@@ -607,7 +607,7 @@ Public MustInherit Class _SPEDPisCofinsObraReceita
 				
 				Public ReadOnly Property CampoParcela_spor() As WhereParameter
 					Get
-						Dim parametro As WhereParameter = New WhereParameter(ColumnNames.CampoParcela_spor, Parameters.CampoParcela_spor, WhereParameter.Operand.EQ)
+						Dim parametro As WhereParameter = New WhereParameter(ColumnNames.CampoParcela_spor, Parameters.CampoParcela_spor, WhereParameter.Operand.Equal)
 						Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, parametro)
 						Return parametro
 					End Get
@@ -616,7 +616,7 @@ Public MustInherit Class _SPEDPisCofinsObraReceita
 				
 				Public ReadOnly Property TipoReceita_spor() As WhereParameter
 					Get
-						Dim parametro As WhereParameter = New WhereParameter(ColumnNames.TipoReceita_spor, Parameters.TipoReceita_spor, WhereParameter.Operand.EQ)
+						Dim parametro As WhereParameter = New WhereParameter(ColumnNames.TipoReceita_spor, Parameters.TipoReceita_spor, WhereParameter.Operand.Equal)
 						Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, parametro)
 						Return parametro
 					End Get
@@ -857,7 +857,7 @@ Public MustInherit Class _SPEDPisCofinsObraReceita
 				If _clause.JoinConditions.ContainsKey(_SPEDPisCofinsObraReceita.ColumnNames.Empresa_spor) Then
 					condicao = _clause.JoinConditions(_SPEDPisCofinsObraReceita.ColumnNames.Empresa_spor)
 				Else
-					condicao = New JoinCondition(_SPEDPisCofinsObraReceita.ColumnNames.Empresa_spor, Parameters.Empresa_spor, "", WhereParameter.Operand.EQ, False, Nothing, "SPEDPisCofinsObraReceita")
+					condicao = New JoinCondition(_SPEDPisCofinsObraReceita.ColumnNames.Empresa_spor, Parameters.Empresa_spor, "", WhereParameter.Operand.Equal, False, Nothing, "SPEDPisCofinsObraReceita")
 					_clause.AddJoinCondition(condicao)
 				End If
 				Return condicao
@@ -871,7 +871,7 @@ Public MustInherit Class _SPEDPisCofinsObraReceita
 				If _clause.JoinConditions.ContainsKey(_SPEDPisCofinsObraReceita.ColumnNames.Obra_spor) Then
 					condicao = _clause.JoinConditions(_SPEDPisCofinsObraReceita.ColumnNames.Obra_spor)
 				Else
-					condicao = New JoinCondition(_SPEDPisCofinsObraReceita.ColumnNames.Obra_spor, Parameters.Obra_spor, "", WhereParameter.Operand.EQ, False, Nothing, "SPEDPisCofinsObraReceita")
+					condicao = New JoinCondition(_SPEDPisCofinsObraReceita.ColumnNames.Obra_spor, Parameters.Obra_spor, "", WhereParameter.Operand.Equal, False, Nothing, "SPEDPisCofinsObraReceita")
 					_clause.AddJoinCondition(condicao)
 				End If
 				Return condicao
@@ -885,7 +885,7 @@ Public MustInherit Class _SPEDPisCofinsObraReceita
 				If _clause.JoinConditions.ContainsKey(_SPEDPisCofinsObraReceita.ColumnNames.CampoParcela_spor) Then
 					condicao = _clause.JoinConditions(_SPEDPisCofinsObraReceita.ColumnNames.CampoParcela_spor)
 				Else
-					condicao = New JoinCondition(_SPEDPisCofinsObraReceita.ColumnNames.CampoParcela_spor, Parameters.CampoParcela_spor, "", WhereParameter.Operand.EQ, False, Nothing, "SPEDPisCofinsObraReceita")
+					condicao = New JoinCondition(_SPEDPisCofinsObraReceita.ColumnNames.CampoParcela_spor, Parameters.CampoParcela_spor, "", WhereParameter.Operand.Equal, False, Nothing, "SPEDPisCofinsObraReceita")
 					_clause.AddJoinCondition(condicao)
 				End If
 				Return condicao
@@ -899,7 +899,7 @@ Public MustInherit Class _SPEDPisCofinsObraReceita
 				If _clause.JoinConditions.ContainsKey(_SPEDPisCofinsObraReceita.ColumnNames.TipoReceita_spor) Then
 					condicao = _clause.JoinConditions(_SPEDPisCofinsObraReceita.ColumnNames.TipoReceita_spor)
 				Else
-					condicao = New JoinCondition(_SPEDPisCofinsObraReceita.ColumnNames.TipoReceita_spor, Parameters.TipoReceita_spor, "", WhereParameter.Operand.EQ, False, Nothing, "SPEDPisCofinsObraReceita")
+					condicao = New JoinCondition(_SPEDPisCofinsObraReceita.ColumnNames.TipoReceita_spor, Parameters.TipoReceita_spor, "", WhereParameter.Operand.Equal, False, Nothing, "SPEDPisCofinsObraReceita")
 					_clause.AddJoinCondition(condicao)
 				End If
 				Return condicao
@@ -981,7 +981,7 @@ Public MustInherit Class _SPEDPisCofinsObraReceita
 			If Me._joinparameter.JoinConditions.ContainsKey(ColumnKey) Then
 				ON_ClauseYet = _joinparameter.JoinConditions.Item(ColumnKey)
 			Else
-				ON_ClauseYet = New JoinCondition(ColumnKey, ColumnParameter, "", WhereParameter.Operand.EQ, False, Nothing, Nothing)
+				ON_ClauseYet = New JoinCondition(ColumnKey, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
 				Me._joinparameter.AddJoinCondition(ON_ClauseYet)
 			End If
 

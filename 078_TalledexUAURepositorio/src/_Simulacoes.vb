@@ -952,7 +952,6 @@ Public MustInherit Class _Simulacoes
 	''' ColumnNames is marked ComVisible(False), so COM callers read the same strings through these
 	''' properties instead.
 	''' </summary>
-	<System.Runtime.InteropServices.ClassInterface(System.Runtime.InteropServices.ClassInterfaceType.None)> _
 	<Microsoft.VisualBasic.ComClass()> _
 	Public class SimulacoesColumnNames
 		

@@ -421,7 +421,7 @@ Public Class TearOffWhereParameter
         ''' </summary>
         Public ReadOnly Property CodigoTnrr_tnrci() As WhereParameter
             Get
-                Dim where As WhereParameter = New WhereParameter(ColumnNames.CodigoTnrr_tnrci, _TabNaturezaRendimentoReinfCodigoImposto.Parameters.CodigoTnrr_tnrci, WhereParameter.Operand.AND_)
+                Dim where As WhereParameter = New WhereParameter(ColumnNames.CodigoTnrr_tnrci, _TabNaturezaRendimentoReinfCodigoImposto.Parameters.CodigoTnrr_tnrci, WhereParameter.Operand.Equal)
                 Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
                 Return where
             End Get
@@ -429,7 +429,7 @@ Public Class TearOffWhereParameter
 
         Public ReadOnly Property NumCimp_tnrci() As WhereParameter
             Get
-                Dim where As WhereParameter = New WhereParameter(ColumnNames.NumCimp_tnrci, _TabNaturezaRendimentoReinfCodigoImposto.Parameters.NumCimp_tnrci, WhereParameter.Operand.AND_)
+                Dim where As WhereParameter = New WhereParameter(ColumnNames.NumCimp_tnrci, _TabNaturezaRendimentoReinfCodigoImposto.Parameters.NumCimp_tnrci, WhereParameter.Operand.Equal)
                 Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
                 Return where
             End Get
@@ -437,7 +437,7 @@ Public Class TearOffWhereParameter
 
         Public ReadOnly Property DataCad_tnrci() As WhereParameter
             Get
-                Dim where As WhereParameter = New WhereParameter(ColumnNames.DataCad_tnrci, _TabNaturezaRendimentoReinfCodigoImposto.Parameters.DataCad_tnrci, WhereParameter.Operand.AND_)
+                Dim where As WhereParameter = New WhereParameter(ColumnNames.DataCad_tnrci, _TabNaturezaRendimentoReinfCodigoImposto.Parameters.DataCad_tnrci, WhereParameter.Operand.Equal)
                 Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
                 Return where
             End Get
@@ -445,7 +445,7 @@ Public Class TearOffWhereParameter
 
         Public ReadOnly Property UsrCad_tnrci() As WhereParameter
             Get
-                Dim where As WhereParameter = New WhereParameter(ColumnNames.UsrCad_tnrci, _TabNaturezaRendimentoReinfCodigoImposto.Parameters.UsrCad_tnrci, WhereParameter.Operand.AND_)
+                Dim where As WhereParameter = New WhereParameter(ColumnNames.UsrCad_tnrci, _TabNaturezaRendimentoReinfCodigoImposto.Parameters.UsrCad_tnrci, WhereParameter.Operand.Equal)
                 Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
                 Return where
             End Get
@@ -791,7 +791,7 @@ Private _joins As JoinsProxy = Nothing
             If _joinparameter.JoinConditions.ContainsKey(columnName) Then
                 jc = _joinparameter.JoinConditions(columnName)
             Else
-                jc = new JoinCondition(columnName, ColumnParameter, "", WhereParameter.Operand.AND_, False, Nothing, Nothing)
+                jc = new JoinCondition(columnName, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
                 _joinparameter.AddJoinCondition(jc)
             End If
 
@@ -860,7 +860,7 @@ Private _joins As JoinsProxy = Nothing
                     If Me._clause.JoinConditions.ContainsKey(ColumnNames.CodigoTnrr_tnrci) Then
                         where = Me._clause.JoinConditions(ColumnNames.CodigoTnrr_tnrci)
                     Else
-                        where = New JoinCondition(ColumnNames.CodigoTnrr_tnrci, _TabNaturezaRendimentoReinfCodigoImposto.Parameters.CodigoTnrr_tnrci, "", WhereParameter.Operand.AND_, False, Nothing, "TabNaturezaRendimentoReinfCodigoImposto")
+                        where = New JoinCondition(ColumnNames.CodigoTnrr_tnrci, _TabNaturezaRendimentoReinfCodigoImposto.Parameters.CodigoTnrr_tnrci, "", WhereParameter.Operand.Equal, False, Nothing, "TabNaturezaRendimentoReinfCodigoImposto")
                         Me._clause.AddJoinCondition(where)
                     End If
 
@@ -874,7 +874,7 @@ Private _joins As JoinsProxy = Nothing
                     If Me._clause.JoinConditions.ContainsKey(ColumnNames.NumCimp_tnrci) Then
                         where = Me._clause.JoinConditions(ColumnNames.NumCimp_tnrci)
                     Else
-                        where = New JoinCondition(ColumnNames.NumCimp_tnrci, _TabNaturezaRendimentoReinfCodigoImposto.Parameters.NumCimp_tnrci, "", WhereParameter.Operand.AND_, False, Nothing, "TabNaturezaRendimentoReinfCodigoImposto")
+                        where = New JoinCondition(ColumnNames.NumCimp_tnrci, _TabNaturezaRendimentoReinfCodigoImposto.Parameters.NumCimp_tnrci, "", WhereParameter.Operand.Equal, False, Nothing, "TabNaturezaRendimentoReinfCodigoImposto")
                         Me._clause.AddJoinCondition(where)
                     End If
 
@@ -888,7 +888,7 @@ Private _joins As JoinsProxy = Nothing
                     If Me._clause.JoinConditions.ContainsKey(ColumnNames.DataCad_tnrci) Then
                         where = Me._clause.JoinConditions(ColumnNames.DataCad_tnrci)
                     Else
-                        where = New JoinCondition(ColumnNames.DataCad_tnrci, _TabNaturezaRendimentoReinfCodigoImposto.Parameters.DataCad_tnrci, "", WhereParameter.Operand.AND_, False, Nothing, "TabNaturezaRendimentoReinfCodigoImposto")
+                        where = New JoinCondition(ColumnNames.DataCad_tnrci, _TabNaturezaRendimentoReinfCodigoImposto.Parameters.DataCad_tnrci, "", WhereParameter.Operand.Equal, False, Nothing, "TabNaturezaRendimentoReinfCodigoImposto")
                         Me._clause.AddJoinCondition(where)
                     End If
 
@@ -902,7 +902,7 @@ Private _joins As JoinsProxy = Nothing
                     If Me._clause.JoinConditions.ContainsKey(ColumnNames.UsrCad_tnrci) Then
                         where = Me._clause.JoinConditions(ColumnNames.UsrCad_tnrci)
                     Else
-                        where = New JoinCondition(ColumnNames.UsrCad_tnrci, _TabNaturezaRendimentoReinfCodigoImposto.Parameters.UsrCad_tnrci, "", WhereParameter.Operand.AND_, False, Nothing, "TabNaturezaRendimentoReinfCodigoImposto")
+                        where = New JoinCondition(ColumnNames.UsrCad_tnrci, _TabNaturezaRendimentoReinfCodigoImposto.Parameters.UsrCad_tnrci, "", WhereParameter.Operand.Equal, False, Nothing, "TabNaturezaRendimentoReinfCodigoImposto")
                         Me._clause.AddJoinCondition(where)
                     End If
 

@@ -425,7 +425,6 @@ Public MustInherit Class _TabObservacaoLancFiscal
     ''' ColumnNames is hidden from COM and holds constants. This class repeats the same names as
     ''' instance properties so COM clients can read them, and the two lists must stay identical.
     ''' </summary>
-    <ClassInterface(ClassInterfaceType.None)> _
     <ComClass()> _
     Public Class TabObservacaoLancFiscalColumnNames
 

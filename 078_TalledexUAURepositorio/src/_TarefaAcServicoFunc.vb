@@ -760,7 +760,6 @@ Public MustInherit Class _TarefaAcServicoFunc
     ''' COM-visible copy of ColumnNames. Each property returns the matching constant, so the two
     ''' cannot drift apart.
     ''' </summary>
-    <ClassInterface(ClassInterfaceType.None)> _
     <ComClass()> _
     Public Class TarefaAcServicoFuncColumnNames
 

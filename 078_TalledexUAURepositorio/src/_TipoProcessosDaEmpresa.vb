@@ -42,7 +42,7 @@ Public MustInherit Class _TipoProcessosDaEmpresa
 			''' </summary>
 			Public ReadOnly Property Num_TipProc() As Talledex.UAU.DAL.WhereParameter
 				Get
-					Dim where As Talledex.UAU.DAL.WhereParameter = New Talledex.UAU.DAL.WhereParameter(ColumnNames.Num_TipProc, Parameters.Num_TipProc, Talledex.UAU.DAL.WhereParameter.Operand.E)
+					Dim where As Talledex.UAU.DAL.WhereParameter = New Talledex.UAU.DAL.WhereParameter(ColumnNames.Num_TipProc, Parameters.Num_TipProc, Talledex.UAU.DAL.WhereParameter.Operand.Equal)
 					Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
 					Return where
 				End Get
@@ -50,7 +50,7 @@ Public MustInherit Class _TipoProcessosDaEmpresa
 
 			Public ReadOnly Property Descri_TipProc() As Talledex.UAU.DAL.WhereParameter
 				Get
-					Dim where As Talledex.UAU.DAL.WhereParameter = New Talledex.UAU.DAL.WhereParameter(ColumnNames.Descri_TipProc, Parameters.Descri_TipProc, Talledex.UAU.DAL.WhereParameter.Operand.E)
+					Dim where As Talledex.UAU.DAL.WhereParameter = New Talledex.UAU.DAL.WhereParameter(ColumnNames.Descri_TipProc, Parameters.Descri_TipProc, Talledex.UAU.DAL.WhereParameter.Operand.Equal)
 					Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
 					Return where
 				End Get
@@ -58,7 +58,7 @@ Public MustInherit Class _TipoProcessosDaEmpresa
 
 			Public ReadOnly Property Depto_TipProc() As Talledex.UAU.DAL.WhereParameter
 				Get
-					Dim where As Talledex.UAU.DAL.WhereParameter = New Talledex.UAU.DAL.WhereParameter(ColumnNames.Depto_TipProc, Parameters.Depto_TipProc, Talledex.UAU.DAL.WhereParameter.Operand.E)
+					Dim where As Talledex.UAU.DAL.WhereParameter = New Talledex.UAU.DAL.WhereParameter(ColumnNames.Depto_TipProc, Parameters.Depto_TipProc, Talledex.UAU.DAL.WhereParameter.Operand.Equal)
 					Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
 					Return where
 				End Get
@@ -66,7 +66,7 @@ Public MustInherit Class _TipoProcessosDaEmpresa
 
 			Public ReadOnly Property UsrCad_TipProc() As Talledex.UAU.DAL.WhereParameter
 				Get
-					Dim where As Talledex.UAU.DAL.WhereParameter = New Talledex.UAU.DAL.WhereParameter(ColumnNames.UsrCad_TipProc, Parameters.UsrCad_TipProc, Talledex.UAU.DAL.WhereParameter.Operand.E)
+					Dim where As Talledex.UAU.DAL.WhereParameter = New Talledex.UAU.DAL.WhereParameter(ColumnNames.UsrCad_TipProc, Parameters.UsrCad_TipProc, Talledex.UAU.DAL.WhereParameter.Operand.Equal)
 					Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
 					Return where
 				End Get
@@ -74,7 +74,7 @@ Public MustInherit Class _TipoProcessosDaEmpresa
 
 			Public ReadOnly Property DtCad_TipProc() As Talledex.UAU.DAL.WhereParameter
 				Get
-					Dim where As Talledex.UAU.DAL.WhereParameter = New Talledex.UAU.DAL.WhereParameter(ColumnNames.DtCad_TipProc, Parameters.DtCad_TipProc, Talledex.UAU.DAL.WhereParameter.Operand.E)
+					Dim where As Talledex.UAU.DAL.WhereParameter = New Talledex.UAU.DAL.WhereParameter(ColumnNames.DtCad_TipProc, Parameters.DtCad_TipProc, Talledex.UAU.DAL.WhereParameter.Operand.Equal)
 					Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
 					Return where
 				End Get
@@ -82,7 +82,7 @@ Public MustInherit Class _TipoProcessosDaEmpresa
 
 			Public ReadOnly Property UsrAlt_TipProc() As Talledex.UAU.DAL.WhereParameter
 				Get
-					Dim where As Talledex.UAU.DAL.WhereParameter = New Talledex.UAU.DAL.WhereParameter(ColumnNames.UsrAlt_TipProc, Parameters.UsrAlt_TipProc, Talledex.UAU.DAL.WhereParameter.Operand.E)
+					Dim where As Talledex.UAU.DAL.WhereParameter = New Talledex.UAU.DAL.WhereParameter(ColumnNames.UsrAlt_TipProc, Parameters.UsrAlt_TipProc, Talledex.UAU.DAL.WhereParameter.Operand.Equal)
 					Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
 					Return where
 				End Get
@@ -90,7 +90,7 @@ Public MustInherit Class _TipoProcessosDaEmpresa
 
 			Public ReadOnly Property DtAlt_TipProc() As Talledex.UAU.DAL.WhereParameter
 				Get
-					Dim where As Talledex.UAU.DAL.WhereParameter = New Talledex.UAU.DAL.WhereParameter(ColumnNames.DtAlt_TipProc, Parameters.DtAlt_TipProc, Talledex.UAU.DAL.WhereParameter.Operand.E)
+					Dim where As Talledex.UAU.DAL.WhereParameter = New Talledex.UAU.DAL.WhereParameter(ColumnNames.DtAlt_TipProc, Parameters.DtAlt_TipProc, Talledex.UAU.DAL.WhereParameter.Operand.Equal)
 					Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
 					Return where
 				End Get
@@ -98,7 +98,7 @@ Public MustInherit Class _TipoProcessosDaEmpresa
 
 			Public ReadOnly Property Emp_TipProc() As Talledex.UAU.DAL.WhereParameter
 				Get
-					Dim where As Talledex.UAU.DAL.WhereParameter = New Talledex.UAU.DAL.WhereParameter(ColumnNames.Emp_TipProc, Parameters.Emp_TipProc, Talledex.UAU.DAL.WhereParameter.Operand.E)
+					Dim where As Talledex.UAU.DAL.WhereParameter = New Talledex.UAU.DAL.WhereParameter(ColumnNames.Emp_TipProc, Parameters.Emp_TipProc, Talledex.UAU.DAL.WhereParameter.Operand.Equal)
 					Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
 					Return where
 				End Get
@@ -106,7 +106,7 @@ Public MustInherit Class _TipoProcessosDaEmpresa
 
 			Public ReadOnly Property Anexos_Tipproc() As Talledex.UAU.DAL.WhereParameter
 				Get
-					Dim where As Talledex.UAU.DAL.WhereParameter = New Talledex.UAU.DAL.WhereParameter(ColumnNames.Anexos_Tipproc, Parameters.Anexos_Tipproc, Talledex.UAU.DAL.WhereParameter.Operand.E)
+					Dim where As Talledex.UAU.DAL.WhereParameter = New Talledex.UAU.DAL.WhereParameter(ColumnNames.Anexos_Tipproc, Parameters.Anexos_Tipproc, Talledex.UAU.DAL.WhereParameter.Operand.Equal)
 					Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
 					Return where
 				End Get
@@ -640,7 +640,7 @@ Public MustInherit Class _TipoProcessosDaEmpresa
             If Me._joinparameter.JoinConditions.ContainsKey(fromTableName) Then
                 JoinCond = Me._joinparameter.JoinConditions(fromTableName)
             Else
-                JoinCond = New Talledex.UAU.DAL.JoinCondition(fromTableName, ColumnParameter, "", Talledex.UAU.DAL.WhereParameter.Operand.E, False, Nothing, Nothing)
+                JoinCond = New Talledex.UAU.DAL.JoinCondition(fromTableName, ColumnParameter, "", Talledex.UAU.DAL.WhereParameter.Operand.Equal, False, Nothing, Nothing)
                 Me._joinparameter.AddJoinCondition(JoinCond)
             End If
             Return JoinCond
@@ -756,7 +756,7 @@ Public MustInherit Class _TipoProcessosDaEmpresa
 					' If the table name changes, both places must change together. An existing
 					' condition for the column is reused, so this object is created only once per
 					' column per join.
-					myClause = New Talledex.UAU.DAL.JoinCondition(ColumnNames.Num_TipProc, Parameters.Num_TipProc, "", Talledex.UAU.DAL.WhereParameter.Operand.E, False, Nothing, "TipoProcessosDaEmpresa")
+					myClause = New Talledex.UAU.DAL.JoinCondition(ColumnNames.Num_TipProc, Parameters.Num_TipProc, "", Talledex.UAU.DAL.WhereParameter.Operand.Equal, False, Nothing, "TipoProcessosDaEmpresa")
 					Me._clause.AddJoinCondition(myClause)
 				End If
 				Return myClause
@@ -769,7 +769,7 @@ Public MustInherit Class _TipoProcessosDaEmpresa
 				If Me._clause.JoinConditions.ContainsKey(ColumnNames.Descri_TipProc) Then
 					myClause = Me._clause.JoinConditions(ColumnNames.Descri_TipProc)
 				Else
-					myClause = New Talledex.UAU.DAL.JoinCondition(ColumnNames.Descri_TipProc, Parameters.Descri_TipProc, "", Talledex.UAU.DAL.WhereParameter.Operand.E, False, Nothing, "TipoProcessosDaEmpresa")
+					myClause = New Talledex.UAU.DAL.JoinCondition(ColumnNames.Descri_TipProc, Parameters.Descri_TipProc, "", Talledex.UAU.DAL.WhereParameter.Operand.Equal, False, Nothing, "TipoProcessosDaEmpresa")
 					Me._clause.AddJoinCondition(myClause)
 				End If
 				Return myClause
@@ -782,7 +782,7 @@ Public MustInherit Class _TipoProcessosDaEmpresa
 				If Me._clause.JoinConditions.ContainsKey(ColumnNames.Depto_TipProc) Then
 					myClause = Me._clause.JoinConditions(ColumnNames.Depto_TipProc)
 				Else
-					myClause = New Talledex.UAU.DAL.JoinCondition(ColumnNames.Depto_TipProc, Parameters.Depto_TipProc, "", Talledex.UAU.DAL.WhereParameter.Operand.E, False, Nothing, "TipoProcessosDaEmpresa")
+					myClause = New Talledex.UAU.DAL.JoinCondition(ColumnNames.Depto_TipProc, Parameters.Depto_TipProc, "", Talledex.UAU.DAL.WhereParameter.Operand.Equal, False, Nothing, "TipoProcessosDaEmpresa")
 					Me._clause.AddJoinCondition(myClause)
 				End If
 				Return myClause
@@ -795,7 +795,7 @@ Public MustInherit Class _TipoProcessosDaEmpresa
 				If Me._clause.JoinConditions.ContainsKey(ColumnNames.UsrCad_TipProc) Then
 					myClause = Me._clause.JoinConditions(ColumnNames.UsrCad_TipProc)
 				Else
-					myClause = New Talledex.UAU.DAL.JoinCondition(ColumnNames.UsrCad_TipProc, Parameters.UsrCad_TipProc, "", Talledex.UAU.DAL.WhereParameter.Operand.E, False, Nothing, "TipoProcessosDaEmpresa")
+					myClause = New Talledex.UAU.DAL.JoinCondition(ColumnNames.UsrCad_TipProc, Parameters.UsrCad_TipProc, "", Talledex.UAU.DAL.WhereParameter.Operand.Equal, False, Nothing, "TipoProcessosDaEmpresa")
 					Me._clause.AddJoinCondition(myClause)
 				End If
 				Return myClause
@@ -808,7 +808,7 @@ Public MustInherit Class _TipoProcessosDaEmpresa
 				If Me._clause.JoinConditions.ContainsKey(ColumnNames.DtCad_TipProc) Then
 					myClause = Me._clause.JoinConditions(ColumnNames.DtCad_TipProc)
 				Else
-					myClause = New Talledex.UAU.DAL.JoinCondition(ColumnNames.DtCad_TipProc, Parameters.DtCad_TipProc, "", Talledex.UAU.DAL.WhereParameter.Operand.E, False, Nothing, "TipoProcessosDaEmpresa")
+					myClause = New Talledex.UAU.DAL.JoinCondition(ColumnNames.DtCad_TipProc, Parameters.DtCad_TipProc, "", Talledex.UAU.DAL.WhereParameter.Operand.Equal, False, Nothing, "TipoProcessosDaEmpresa")
 					Me._clause.AddJoinCondition(myClause)
 				End If
 				Return myClause
@@ -821,7 +821,7 @@ Public MustInherit Class _TipoProcessosDaEmpresa
 				If Me._clause.JoinConditions.ContainsKey(ColumnNames.UsrAlt_TipProc) Then
 					myClause = Me._clause.JoinConditions(ColumnNames.UsrAlt_TipProc)
 				Else
-					myClause = New Talledex.UAU.DAL.JoinCondition(ColumnNames.UsrAlt_TipProc, Parameters.UsrAlt_TipProc, "", Talledex.UAU.DAL.WhereParameter.Operand.E, False, Nothing, "TipoProcessosDaEmpresa")
+					myClause = New Talledex.UAU.DAL.JoinCondition(ColumnNames.UsrAlt_TipProc, Parameters.UsrAlt_TipProc, "", Talledex.UAU.DAL.WhereParameter.Operand.Equal, False, Nothing, "TipoProcessosDaEmpresa")
 					Me._clause.AddJoinCondition(myClause)
 				End If
 				Return myClause
@@ -834,7 +834,7 @@ Public MustInherit Class _TipoProcessosDaEmpresa
 				If Me._clause.JoinConditions.ContainsKey(ColumnNames.DtAlt_TipProc) Then
 					myClause = Me._clause.JoinConditions(ColumnNames.DtAlt_TipProc)
 				Else
-					myClause = New Talledex.UAU.DAL.JoinCondition(ColumnNames.DtAlt_TipProc, Parameters.DtAlt_TipProc, "", Talledex.UAU.DAL.WhereParameter.Operand.E, False, Nothing, "TipoProcessosDaEmpresa")
+					myClause = New Talledex.UAU.DAL.JoinCondition(ColumnNames.DtAlt_TipProc, Parameters.DtAlt_TipProc, "", Talledex.UAU.DAL.WhereParameter.Operand.Equal, False, Nothing, "TipoProcessosDaEmpresa")
 					Me._clause.AddJoinCondition(myClause)
 				End If
 				Return myClause
@@ -847,7 +847,7 @@ Public MustInherit Class _TipoProcessosDaEmpresa
 				If Me._clause.JoinConditions.ContainsKey(ColumnNames.Emp_TipProc) Then
 					myClause = Me._clause.JoinConditions(ColumnNames.Emp_TipProc)
 				Else
-					myClause = New Talledex.UAU.DAL.JoinCondition(ColumnNames.Emp_TipProc, Parameters.Emp_TipProc, "", Talledex.UAU.DAL.WhereParameter.Operand.E, False, Nothing, "TipoProcessosDaEmpresa")
+					myClause = New Talledex.UAU.DAL.JoinCondition(ColumnNames.Emp_TipProc, Parameters.Emp_TipProc, "", Talledex.UAU.DAL.WhereParameter.Operand.Equal, False, Nothing, "TipoProcessosDaEmpresa")
 					Me._clause.AddJoinCondition(myClause)
 				End If
 				Return myClause
@@ -860,7 +860,7 @@ Public MustInherit Class _TipoProcessosDaEmpresa
 				If Me._clause.JoinConditions.ContainsKey(ColumnNames.Anexos_Tipproc) Then
 					myClause = Me._clause.JoinConditions(ColumnNames.Anexos_Tipproc)
 				Else
-					myClause = New Talledex.UAU.DAL.JoinCondition(ColumnNames.Anexos_Tipproc, Parameters.Anexos_Tipproc, "", Talledex.UAU.DAL.WhereParameter.Operand.E, False, Nothing, "TipoProcessosDaEmpresa")
+					myClause = New Talledex.UAU.DAL.JoinCondition(ColumnNames.Anexos_Tipproc, Parameters.Anexos_Tipproc, "", Talledex.UAU.DAL.WhereParameter.Operand.Equal, False, Nothing, "TipoProcessosDaEmpresa")
 					Me._clause.AddJoinCondition(myClause)
 				End If
 				Return myClause

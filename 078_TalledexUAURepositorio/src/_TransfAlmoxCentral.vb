@@ -54,7 +54,7 @@ Public MustInherit Class _TransfAlmoxCentral
                     ' Every read of this property adds another condition to the query, so
                     ' reading it twice filters the column twice. Use the cached property on
                     ' WhereClause when only one condition per column is wanted.
-                    Dim where As WhereParameter = New WhereParameter(ColumnNames.NumSai_ItemAlmC, Parameters.NumSai_ItemAlmC, WhereParameter.Operand.Eq)
+                    Dim where As WhereParameter = New WhereParameter(ColumnNames.NumSai_ItemAlmC, Parameters.NumSai_ItemAlmC, WhereParameter.Operand.Equal)
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
                     Return where
                 End Get
@@ -62,7 +62,7 @@ Public MustInherit Class _TransfAlmoxCentral
 
             Public ReadOnly Property EmpresaSai_ItemAlmC() As WhereParameter
                 Get
-                    Dim where As WhereParameter = New WhereParameter(ColumnNames.EmpresaSai_ItemAlmC, Parameters.EmpresaSai_ItemAlmC, WhereParameter.Operand.Eq)
+                    Dim where As WhereParameter = New WhereParameter(ColumnNames.EmpresaSai_ItemAlmC, Parameters.EmpresaSai_ItemAlmC, WhereParameter.Operand.Equal)
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
                     Return where
                 End Get
@@ -70,7 +70,7 @@ Public MustInherit Class _TransfAlmoxCentral
 
             Public ReadOnly Property Empresa_ItemAlmC() As WhereParameter
                 Get
-                    Dim where As WhereParameter = New WhereParameter(ColumnNames.Empresa_ItemAlmC, Parameters.Empresa_ItemAlmC, WhereParameter.Operand.Eq)
+                    Dim where As WhereParameter = New WhereParameter(ColumnNames.Empresa_ItemAlmC, Parameters.Empresa_ItemAlmC, WhereParameter.Operand.Equal)
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
                     Return where
                 End Get
@@ -78,7 +78,7 @@ Public MustInherit Class _TransfAlmoxCentral
 
             Public ReadOnly Property NumProc_ItemAlmC() As WhereParameter
                 Get
-                    Dim where As WhereParameter = New WhereParameter(ColumnNames.NumProc_ItemAlmC, Parameters.NumProc_ItemAlmC, WhereParameter.Operand.Eq)
+                    Dim where As WhereParameter = New WhereParameter(ColumnNames.NumProc_ItemAlmC, Parameters.NumProc_ItemAlmC, WhereParameter.Operand.Equal)
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
                     Return where
                 End Get
@@ -86,7 +86,7 @@ Public MustInherit Class _TransfAlmoxCentral
 
             Public ReadOnly Property ObraProc_ItemAlmC() As WhereParameter
                 Get
-                    Dim where As WhereParameter = New WhereParameter(ColumnNames.ObraProc_ItemAlmC, Parameters.ObraProc_ItemAlmC, WhereParameter.Operand.Eq)
+                    Dim where As WhereParameter = New WhereParameter(ColumnNames.ObraProc_ItemAlmC, Parameters.ObraProc_ItemAlmC, WhereParameter.Operand.Equal)
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
                     Return where
                 End Get
@@ -94,7 +94,7 @@ Public MustInherit Class _TransfAlmoxCentral
 
             Public ReadOnly Property CodInsProc_ItemAlmC() As WhereParameter
                 Get
-                    Dim where As WhereParameter = New WhereParameter(ColumnNames.CodInsProc_ItemAlmC, Parameters.CodInsProc_ItemAlmC, WhereParameter.Operand.Eq)
+                    Dim where As WhereParameter = New WhereParameter(ColumnNames.CodInsProc_ItemAlmC, Parameters.CodInsProc_ItemAlmC, WhereParameter.Operand.Equal)
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
                     Return where
                 End Get
@@ -573,7 +573,7 @@ Public MustInherit Class _TransfAlmoxCentral
                     If _clause.JoinConditions.ContainsKey(TransfAlmoxCentral.ColumnNames.NumSai_ItemAlmC) Then
                         where = _clause.JoinConditions(TransfAlmoxCentral.ColumnNames.NumSai_ItemAlmC)
                     Else
-                        where = New JoinCondition(TransfAlmoxCentral.ColumnNames.NumSai_ItemAlmC, Parameters.NumSai_ItemAlmC, "", WhereParameter.Operand.Eq, False, Nothing, "TransfAlmoxCentral")
+                        where = New JoinCondition(TransfAlmoxCentral.ColumnNames.NumSai_ItemAlmC, Parameters.NumSai_ItemAlmC, "", WhereParameter.Operand.Equal, False, Nothing, "TransfAlmoxCentral")
                         _clause.AddJoinCondition(where)
                     End If
 
@@ -587,7 +587,7 @@ Public MustInherit Class _TransfAlmoxCentral
                     If _clause.JoinConditions.ContainsKey(TransfAlmoxCentral.ColumnNames.EmpresaSai_ItemAlmC) Then
                         where = _clause.JoinConditions(TransfAlmoxCentral.ColumnNames.EmpresaSai_ItemAlmC)
                     Else
-                        where = New JoinCondition(TransfAlmoxCentral.ColumnNames.EmpresaSai_ItemAlmC, Parameters.EmpresaSai_ItemAlmC, "", WhereParameter.Operand.Eq, False, Nothing, "TransfAlmoxCentral")
+                        where = New JoinCondition(TransfAlmoxCentral.ColumnNames.EmpresaSai_ItemAlmC, Parameters.EmpresaSai_ItemAlmC, "", WhereParameter.Operand.Equal, False, Nothing, "TransfAlmoxCentral")
                         _clause.AddJoinCondition(where)
                     End If
 
@@ -601,7 +601,7 @@ Public MustInherit Class _TransfAlmoxCentral
                     If _clause.JoinConditions.ContainsKey(TransfAlmoxCentral.ColumnNames.Empresa_ItemAlmC) Then
                         where = _clause.JoinConditions(TransfAlmoxCentral.ColumnNames.Empresa_ItemAlmC)
                     Else
-                        where = New JoinCondition(TransfAlmoxCentral.ColumnNames.Empresa_ItemAlmC, Parameters.Empresa_ItemAlmC, "", WhereParameter.Operand.Eq, False, Nothing, "TransfAlmoxCentral")
+                        where = New JoinCondition(TransfAlmoxCentral.ColumnNames.Empresa_ItemAlmC, Parameters.Empresa_ItemAlmC, "", WhereParameter.Operand.Equal, False, Nothing, "TransfAlmoxCentral")
                         _clause.AddJoinCondition(where)
                     End If
 
@@ -615,7 +615,7 @@ Public MustInherit Class _TransfAlmoxCentral
                     If _clause.JoinConditions.ContainsKey(TransfAlmoxCentral.ColumnNames.NumProc_ItemAlmC) Then
                         where = _clause.JoinConditions(TransfAlmoxCentral.ColumnNames.NumProc_ItemAlmC)
                     Else
-                        where = New JoinCondition(TransfAlmoxCentral.ColumnNames.NumProc_ItemAlmC, Parameters.NumProc_ItemAlmC, "", WhereParameter.Operand.Eq, False, Nothing, "TransfAlmoxCentral")
+                        where = New JoinCondition(TransfAlmoxCentral.ColumnNames.NumProc_ItemAlmC, Parameters.NumProc_ItemAlmC, "", WhereParameter.Operand.Equal, False, Nothing, "TransfAlmoxCentral")
                         _clause.AddJoinCondition(where)
                     End If
 
@@ -629,7 +629,7 @@ Public MustInherit Class _TransfAlmoxCentral
                     If _clause.JoinConditions.ContainsKey(TransfAlmoxCentral.ColumnNames.ObraProc_ItemAlmC) Then
                         where = _clause.JoinConditions(TransfAlmoxCentral.ColumnNames.ObraProc_ItemAlmC)
                     Else
-                        where = New JoinCondition(TransfAlmoxCentral.ColumnNames.ObraProc_ItemAlmC, Parameters.ObraProc_ItemAlmC, "", WhereParameter.Operand.Eq, False, Nothing, "TransfAlmoxCentral")
+                        where = New JoinCondition(TransfAlmoxCentral.ColumnNames.ObraProc_ItemAlmC, Parameters.ObraProc_ItemAlmC, "", WhereParameter.Operand.Equal, False, Nothing, "TransfAlmoxCentral")
                         _clause.AddJoinCondition(where)
                     End If
 
@@ -643,7 +643,7 @@ Public MustInherit Class _TransfAlmoxCentral
                     If _clause.JoinConditions.ContainsKey(TransfAlmoxCentral.ColumnNames.CodInsProc_ItemAlmC) Then
                         where = _clause.JoinConditions(TransfAlmoxCentral.ColumnNames.CodInsProc_ItemAlmC)
                     Else
-                        where = New JoinCondition(TransfAlmoxCentral.ColumnNames.CodInsProc_ItemAlmC, Parameters.CodInsProc_ItemAlmC, "", WhereParameter.Operand.Eq, False, Nothing, "TransfAlmoxCentral")
+                        where = New JoinCondition(TransfAlmoxCentral.ColumnNames.CodInsProc_ItemAlmC, Parameters.CodInsProc_ItemAlmC, "", WhereParameter.Operand.Equal, False, Nothing, "TransfAlmoxCentral")
                         _clause.AddJoinCondition(where)
                     End If
 
@@ -679,7 +679,7 @@ Public MustInherit Class _TransfAlmoxCentral
             If Me._joinparameter.JoinConditions.ContainsKey(ColumnName) Then
                 where = Me._joinparameter.JoinConditions(ColumnName)
             Else
-                where = New JoinCondition(ColumnName, ColumnParameter, "", WhereParameter.Operand.Eq, False, Nothing, Nothing)
+                where = New JoinCondition(ColumnName, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
                 Me._joinparameter.AddJoinCondition(where)
             End If
             Return where

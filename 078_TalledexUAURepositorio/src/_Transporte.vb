@@ -1130,7 +1130,6 @@ Public MustInherit Class _Transporte
 	''' ColumnNames is hidden from COM, so COM callers read the same names through these instance
 	''' properties. The strings must stay identical to ColumnNames.
 	''' </summary>
-	<System.Runtime.InteropServices.ClassInterface(System.Runtime.InteropServices.ClassInterfaceType.None)>
 	<ComClass()>
 	Public class TransporteColumnNames
 	Public Sub New()

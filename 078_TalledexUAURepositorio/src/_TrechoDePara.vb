@@ -94,7 +94,6 @@ Public MustInherit Class _TrechoDePara
 		
 	End Class
 	
-	<ClassInterface(ClassInterfaceType.None)>
 	<ComClass()>
 	Public Class TrechoDeParaColumnNames
 		Public ReadOnly Property NumTrec_tredp As String 

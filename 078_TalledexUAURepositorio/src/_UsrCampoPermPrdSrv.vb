@@ -1172,7 +1172,6 @@ Partial Public MustInherit Class _UsrCampoPermPrdSrv
 ''' matching constant.
 ''' </summary>
 <ComClass()> _
-<System.Runtime.InteropServices.ClassInterface(ClassInterfaceType.None)> _
 Public Class UsrCampoPermPrdSrvColumnNames
 
 		Public ReadOnly Property Usuario_ucp As String

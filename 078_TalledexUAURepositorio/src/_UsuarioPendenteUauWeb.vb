@@ -316,7 +316,6 @@ Public MustInherit Class _UsuarioPendenteUauWeb
 #End Region	
 
 #Region "ColumnNamesCOM"
-    <System.Runtime.InteropServices.ClassInterface(System.Runtime.InteropServices.ClassInterfaceType.None)>
     <Microsoft.VisualBasic.ComClass()>
     Public class UsuarioPendenteUauWebColumnNames
 

@@ -81,7 +81,6 @@ Public MustInherit Class _ValIdx
     ''' Instance properties mirror the ColumnNames constants, because COM clients of a ComClass
     ''' reach instance members only.
     ''' </summary>
-    <System.Runtime.InteropServices.ClassInterface(System.Runtime.InteropServices.ClassInterfaceType.None)>
     <ComClass()> _
     Public Class ValIdxColumnNames
 

@@ -1460,7 +1460,6 @@ Public MustInherit Class _VendaCarteiraProcPag
 	''' COM callers cannot reach the ComVisible(False) ColumnNames constants, so this class returns
 	''' the same strings as properties. Keep both lists in step.
 	''' </summary>
-	<System.Runtime.InteropServices.ClassInterface(System.Runtime.InteropServices.ClassInterfaceType.None)>
 	<ComClass()>
 	Public Class VendaCarteiraProcPagColumnNames
 		Public ReadOnly Property [Id_vcproc]() As String

@@ -2152,7 +2152,6 @@ Public MustInherit Class _VendaDescontoImpostoHist
     ''' <summary>
     ''' A COM-visible mirror of ColumnNames. Each property returns the matching constant.
     ''' </summary>
-    <ClassInterface(ClassInterfaceType.None)> _
     <ComClass()> _
     public class VendaDescontoImpostoHistColumnNames
 

@@ -2383,7 +2383,6 @@ Public MustInherit Class _VendaPlanejParametro
 	''' A COM-visible copy of the column names, reached through ColumnNamesCOM. Its values must
 	''' stay identical to the constants in ColumnNames.
 	''' </summary>
-	<ClassInterface(ClassInterfaceType.None)>
 	<ComClass()>
 	Public Class VendaPlanejParametroColumnNames
 

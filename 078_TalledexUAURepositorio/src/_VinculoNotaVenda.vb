@@ -1325,7 +1325,6 @@ Public MustInherit Class _VinculoNotaVenda
     ''' This exposes the column names to COM clients, which cannot see the ComVisible(False)
     ''' ColumnNames class. Its strings must stay equal to those constants.
     ''' </summary>
-    <System.Runtime.InteropServices.ClassInterface(System.Runtime.InteropServices.ClassInterfaceType.None)>
     <ComClass()>
     Public Class VinculoNotaVendaColumnNames
 

@@ -4,8 +4,9 @@ Imports System.Net.Sockets
 Imports System.Threading
 
 ''' <summary>
-''' Starts the published UAUApi (out/UAUApi, made by build.sh) with xsp4 on 127.0.0.1 and a free
-''' port, as the README does, and stops it when the tests of the collection end.
+''' Starts the published UAUApi (out/UAUApi, made by build.sh) with the web host that stands in for
+''' xsp4 (stubs/WebHost) on 127.0.0.1 and a free port, as the README does, and stops it when the
+''' tests of the collection end.
 ''' </summary>
 Public Class ApiFixture
     Implements IDisposable
@@ -25,9 +26,9 @@ Public Class ApiFixture
         Dim porta = CType(listener.LocalEndpoint, IPEndPoint).Port
         listener.Stop()
 
-        Dim inicio As New ProcessStartInfo("xsp4", $"--address 127.0.0.1 --port {porta} --root ""{Site}"" --nonstop") With {
+        Dim host = Path.Combine(raiz, "stubs", "WebHost", "bin", "Release", "UauWebHost.exe")
+        Dim inicio As New ProcessStartInfo("mono", $"""{host}"" --address 127.0.0.1 --port {porta} --root ""{Site}""") With {
             .UseShellExecute = False, .RedirectStandardOutput = True, .RedirectStandardError = True}
-        inicio.EnvironmentVariables("MONO_IOMAP") = "all"
         servidor = Process.Start(inicio)
         servidor.BeginOutputReadLine()
         servidor.BeginErrorReadLine()
@@ -40,7 +41,7 @@ Public Class ApiFixture
                     Exit Do
                 End Using
             Catch ex As SocketException
-                If DateTime.Now > limite Then Throw New TimeoutException("xsp4 did not start", ex)
+                If DateTime.Now > limite Then Throw New TimeoutException("the web host did not start", ex)
                 Thread.Sleep(250)
             End Try
         Loop

@@ -16,7 +16,24 @@ namespace Talledex.UAU.Helpers.Sistema
         Inclusao = 8,
         Alteracao = 16,
         Exclusao = 32,
-        Autorizacao_Aprovacao = 64
+        Autorizacao_Aprovacao = 64,
+
+        // The same permissions under the names other callers give them.
+        Consultar = Consulta,
+        ConsultaIntegracao = Consulta,
+        EmiteRelatorio = Emissao,
+        Incluir = Inclusao,
+        Inserir = Inclusao,
+        IncusaoIntegracao = Inclusao,
+        Alterar = Alteracao,
+        Editar = Alteracao,
+        Gravar = Alteracao,
+        AlteracaoIntegracao = Alteracao,
+        Excluir = Exclusao,
+        Deletar = Exclusao,
+        ExclusaoIntegracao = Exclusao,
+        PermiteAutorizar = Autorizacao_Aprovacao,
+        VisualizarSenhaIntegracao = 128
     }
 
     public interface IUAUProgramaPermissao

@@ -513,8 +513,8 @@ Public Class WsCotacao
     End Sub
     'BuscarItensCotacao()
     '_________________________________________________________________________________________________
-    Public Overloads Function BuscarItensCotacao(ByVal intNumCot As [Integer], ByVal intEmpresa As [Integer], ByVal bytCondPagto As [Byte],
-ByVal intCodForn As [Integer]) As DataSet
+    Public Overloads Function BuscarItensCotacao(ByVal intNumCot As Integer, ByVal intEmpresa As Integer, ByVal bytCondPagto As [Byte],
+ByVal intCodForn As Integer) As DataSet
 
         ' Builds the body from four keys and converts the JSON reply to a DataSet through
         ' JsonConvertCustom. The Byte parameter limits cond_pagto to 0..255.
@@ -549,7 +549,7 @@ ByVal intCodForn As [Integer]) As DataSet
     ''' Returns the service's Boolean verdict on the typed quantity dblQtdeDig for one item of one
     ''' supplier's quotation.
     ''' </summary>
-    Public Overloads Function ValidaQtdeFornecedorComQtdeSolicitada(ByVal intEmpresa As [Integer], ByVal intCotacao As [Integer], ByVal intFornecedor As [Integer], ByVal bytCondPagto As [Byte], ByVal strInsumoServ As [String],
+    Public Overloads Function ValidaQtdeFornecedorComQtdeSolicitada(ByVal intEmpresa As Integer, ByVal intCotacao As Integer, ByVal intFornecedor As Integer, ByVal bytCondPagto As [Byte], ByVal strInsumoServ As [String],
 ByVal bytTipoCot As [Byte], ByVal dblQtdeDig As [Double]) As Boolean
 
         Dim response As RestResponse = Nothing
@@ -592,7 +592,7 @@ ByVal bytTipoCot As [Byte], ByVal dblQtdeDig As [Double]) As Boolean
     ''' The comparison sign for num_ent is passed as a String here. BuscarItensEntregaInnerJoin and
     ''' BuscarParcelaCot take an Operand for the same kind of filter.
     ''' </summary>
-    Public Overloads Function RetornaQtdeTotalItensEntrega(ByVal intEmpresa As [Integer], ByVal intForn As [Integer], ByVal intCotacao As [Integer], ByVal bytCondPagto As [Byte], ByVal strCodIns As [String], ByVal intNumEnt As [Integer], ByVal strSinalNumEnt As [String]) As [Double]
+    Public Overloads Function RetornaQtdeTotalItensEntrega(ByVal intEmpresa As Integer, ByVal intForn As Integer, ByVal intCotacao As Integer, ByVal bytCondPagto As [Byte], ByVal strCodIns As [String], ByVal intNumEnt As Integer, ByVal strSinalNumEnt As [String]) As [Double]
 
         Dim response As RestResponse = Nothing
         Try
@@ -630,10 +630,10 @@ ByVal bytTipoCot As [Byte], ByVal dblQtdeDig As [Double]) As Boolean
 
     ''' <summary>
     ''' Only intNumCot is required. Omitted filters are sent as -1, not left out of the body, and
-    ''' the sign defaults to Operand.igual. Unlike the other overloads, bytCondPagto is an Integer
+    ''' the sign defaults to Operand.Equal. Unlike the other overloads, bytCondPagto is an Integer
     ''' despite its prefix, so values above 255 are accepted here.
     ''' </summary>
-    Public Overloads Function BuscarParcelaCot(ByVal intNumCot As [Integer], Optional ByVal intEmpresa As [Integer] = -1, Optional ByVal bytCondPagto As [Integer] = -1, Optional ByVal intCodForn As [Integer] = -1, Optional ByVal intNumEnt As [Integer] = -1, Optional ByVal intNumParc As [Integer] = -1, Optional ByVal SinalNumParc As Operand = Operand.igual) As DataSet
+    Public Overloads Function BuscarParcelaCot(ByVal intNumCot As Integer, Optional ByVal intEmpresa As Integer = -1, Optional ByVal bytCondPagto As Integer = -1, Optional ByVal intCodForn As Integer = -1, Optional ByVal intNumEnt As Integer = -1, Optional ByVal intNumParc As Integer = -1, Optional ByVal SinalNumParc As Operand = Operand.Equal) As DataSet
 
         Dim response As RestResponse = Nothing
         Try
@@ -733,7 +733,7 @@ ByVal bytTipoCot As [Byte], ByVal dblQtdeDig As [Double]) As Boolean
     End Function
 
     '****TELA: Condições de Pagtos
-    Public Overloads Sub InserirAlteraComentFornFrete(ByVal intEmpresa As [Integer], ByVal intForn As [Integer], ByVal intCotacao As [Integer], ByVal bytCondPagto As [Byte], ByVal bytTipoComent As [Byte], ByVal intEfetPgtoParc As [Integer], ByVal strDtVencIni As [String], ByVal dblQtdeParc As [Double], ByVal dblIntevParc As [Double], ByVal strObsPgto As [String], ByVal strObsEntrega As [String], ByVal intTipoPgto As [Integer], ByVal intTemFrete As [Integer], ByVal intDiaIniVenc As [Integer], ByVal intQtdeEnt As [Integer], ByVal intIntervEnt As [Integer])
+    Public Overloads Sub InserirAlteraComentFornFrete(ByVal intEmpresa As Integer, ByVal intForn As Integer, ByVal intCotacao As Integer, ByVal bytCondPagto As [Byte], ByVal bytTipoComent As [Byte], ByVal intEfetPgtoParc As Integer, ByVal strDtVencIni As [String], ByVal dblQtdeParc As [Double], ByVal dblIntevParc As [Double], ByVal strObsPgto As [String], ByVal strObsEntrega As [String], ByVal intTipoPgto As Integer, ByVal intTemFrete As Integer, ByVal intDiaIniVenc As Integer, ByVal intQtdeEnt As Integer, ByVal intIntervEnt As Integer)
 
         ' Sixteen positional arguments map one to one onto request fields, so argument order must
         ' match the signature exactly. strDtVencIni is sent as text, so its date format is
@@ -791,7 +791,7 @@ ByVal bytTipoCot As [Byte], ByVal dblQtdeDig As [Double]) As Boolean
     End Sub
 
     '****TELA: Informações da Cotcação
-    Public Overloads Function BuscarItensCotacao2(ByVal intNumCot As [Integer], ByVal intEmpresa As [Integer], ByVal bytCondPagto As [Byte], ByVal intCodForn As [Integer], ByVal dblQtdeEnt As Double,
+    Public Overloads Function BuscarItensCotacao2(ByVal intNumCot As Integer, ByVal intEmpresa As Integer, ByVal bytCondPagto As [Byte], ByVal intCodForn As Integer, ByVal dblQtdeEnt As Double,
       ByVal strCodIns As String) As DataSet
 
         ' Same keys as BuscarItensCotacao, plus a delivery quantity and an item code. The reply is
@@ -827,7 +827,7 @@ ByVal bytTipoCot As [Byte], ByVal dblQtdeDig As [Double]) As Boolean
     End Function
 
     '****TELA: Informações da Entrega
-    Public Overloads Function BuscarItensEntregaRecordset(ByVal intNumCot As [Integer], ByVal intEmpresa As [Integer], ByVal bytCondPagto As [Byte], ByVal intCodForn As [Integer], ByVal intNumEnt As [Integer], ByVal strCodIns As [String]) As DataSet
+    Public Overloads Function BuscarItensEntregaRecordset(ByVal intNumCot As Integer, ByVal intEmpresa As Integer, ByVal bytCondPagto As [Byte], ByVal intCodForn As Integer, ByVal intNumEnt As Integer, ByVal strCodIns As [String]) As DataSet
 
         ' Filters by delivery number and item code on top of the quotation keys. The reply is a
         ' DataSet.
@@ -900,8 +900,8 @@ ByVal bytTipoCot As [Byte], ByVal dblQtdeDig As [Double]) As Boolean
     ''' SinalNumEnt goes to the service as the comparison to apply to num_ent, alongside the other
     ''' keys.
     ''' </summary>
-    Public Overloads Function BuscarItensEntregaInnerJoin(ByVal intNumCot As [Integer], ByVal intEmpresa As [Integer], ByVal bytCondPagto As [Byte], ByVal intCodForn As [Integer],
-            ByVal intNumEnt As [Integer], ByVal SinalNumEnt As Operand, ByVal strCodIns As [String]) As DataSet
+    Public Overloads Function BuscarItensEntregaInnerJoin(ByVal intNumCot As Integer, ByVal intEmpresa As Integer, ByVal bytCondPagto As [Byte], ByVal intCodForn As Integer,
+            ByVal intNumEnt As Integer, ByVal SinalNumEnt As Operand, ByVal strCodIns As [String]) As DataSet
 
         Dim response As RestResponse = Nothing
         Try
@@ -937,7 +937,7 @@ ByVal bytTipoCot As [Byte], ByVal dblQtdeDig As [Double]) As Boolean
     End Function
 
     '****TELA: Tela de Condições de Pagamento/Entrega
-    Public Overloads Function BuscaComentFornFrete(ByVal intEmpresa As [Integer], ByVal intNumCot As [Integer], ByVal intCodForn As [Integer], ByVal bytCondPagto As [Byte], ByVal bytTipoComent As [Byte]) As DataSet
+    Public Overloads Function BuscaComentFornFrete(ByVal intEmpresa As Integer, ByVal intNumCot As Integer, ByVal intCodForn As Integer, ByVal bytCondPagto As [Byte], ByVal bytTipoComent As [Byte]) As DataSet
 
         ' Takes the same five keys as ConsultarComentarioFornecedor but returns a DataSet, where
         ' that method returns a typed ComentFornCot.
@@ -1059,8 +1059,8 @@ ByVal bytTipoCot As [Byte], ByVal dblQtdeDig As [Double]) As Boolean
     ''' <summary>
     ''' Same four keys as BuscarItensCotacao but a different route. The reply is a DataSet.
     ''' </summary>
-    Public Overloads Function BuscarItensCotServ(ByVal intNumCot As [Integer], ByVal intEmpresa As [Integer], ByVal bytCondPagto As [Byte],
-            ByVal intCodForn As [Integer]) As DataSet
+    Public Overloads Function BuscarItensCotServ(ByVal intNumCot As Integer, ByVal intEmpresa As Integer, ByVal bytCondPagto As [Byte],
+            ByVal intCodForn As Integer) As DataSet
 
         Dim response As RestResponse = Nothing
         Try
@@ -1141,7 +1141,7 @@ ByVal bytTipoCot As [Byte], ByVal dblQtdeDig As [Double]) As Boolean
     ''' Same error rule as the other Subs here: a non-OK status raises an error only when the body
     ''' is not empty.
     ''' </summary>
-    Public Overloads Sub AtualizaItemEntrega(ByVal intEmpresa As [Integer], ByVal strCodIns As [String], ByVal intCotacao As [Integer], ByVal bytCondPagto As [Byte], ByVal intForn As [Integer], ByVal intNumEnt As [Integer], ByVal dblQtde As [Double])
+    Public Overloads Sub AtualizaItemEntrega(ByVal intEmpresa As Integer, ByVal strCodIns As [String], ByVal intCotacao As Integer, ByVal bytCondPagto As [Byte], ByVal intForn As Integer, ByVal intNumEnt As Integer, ByVal dblQtde As [Double])
 
         Dim response As RestResponse = Nothing
         Try
@@ -1180,7 +1180,7 @@ ByVal bytTipoCot As [Byte], ByVal dblQtdeDig As [Double]) As Boolean
     ''' Same status rule as AtualizaItemEntrega. The parcel is addressed by num_parc together with
     ''' the delivery number num_ent.
     ''' </summary>
-    Public Overloads Sub AtualizaQtdeParcela(ByVal intEmpresa As [Integer], ByVal intNumParc As [Integer], ByVal intCotacao As [Integer], ByVal bytCondPagto As [Byte], ByVal intForn As [Integer], ByVal intNumEnt As [Integer], ByVal dblQtde As [Double])
+    Public Overloads Sub AtualizaQtdeParcela(ByVal intEmpresa As Integer, ByVal intNumParc As Integer, ByVal intCotacao As Integer, ByVal bytCondPagto As [Byte], ByVal intForn As Integer, ByVal intNumEnt As Integer, ByVal dblQtde As [Double])
 
         Dim response As RestResponse = Nothing
         Try
@@ -1218,8 +1218,8 @@ ByVal bytTipoCot As [Byte], ByVal dblQtdeDig As [Double]) As Boolean
     ''' Returns the Boolean from the reply. The delivery number goes as num_entrega here, not
     ''' num_ent.
     ''' </summary>
-    Public Overloads Function DeletaParcelas(ByVal intEmpresa As [Integer], ByVal intForn As [Integer], ByVal intCotacao As [Integer], ByVal intCondPagto As [Integer],
-            ByVal intNumEntrega As [Integer], ByVal intParcela As [Integer]) As [Boolean]
+    Public Overloads Function DeletaParcelas(ByVal intEmpresa As Integer, ByVal intForn As Integer, ByVal intCotacao As Integer, ByVal intCondPagto As Integer,
+            ByVal intNumEntrega As Integer, ByVal intParcela As Integer) As [Boolean]
 
         Dim response As RestResponse = Nothing
         Try
@@ -1257,8 +1257,8 @@ ByVal bytTipoCot As [Byte], ByVal dblQtdeDig As [Double]) As Boolean
     ''' JObject or JArray. For a scalar it gives a plain Boolean, Long, Double or String. Callers
     ''' must inspect the type.
     ''' </summary>
-    Public Overloads Function DeletaItensEntrega(ByVal intEmpresa As [Integer], ByVal intForn As [Integer], ByVal intCondPagto As [Integer], ByVal intNumCot As [Integer],
-            ByVal intNumEntrega As [Integer], ByVal strCodIns As [String]) As [Object]
+    Public Overloads Function DeletaItensEntrega(ByVal intEmpresa As Integer, ByVal intForn As Integer, ByVal intCondPagto As Integer, ByVal intNumCot As Integer,
+            ByVal intNumEntrega As Integer, ByVal strCodIns As [String]) As [Object]
 
         Dim response As RestResponse = Nothing
         Try
@@ -1295,7 +1295,7 @@ ByVal bytTipoCot As [Byte], ByVal dblQtdeDig As [Double]) As Boolean
     ''' dataVencParc is a DateTime, so its textual form in the body depends on the serializer behind
     ''' AddJsonBody, not on this method.
     ''' </summary>
-    Public Overloads Function InserirParcelas(ByVal intEmpresa As [Integer], ByVal intCotacao As [Integer], ByVal intCondPagto As [Integer], ByVal intCodForn As [Integer], ByVal intParcela As [Integer], ByVal dataVencParc As DateTime, ByVal dblValorVenc As [Double], ByVal intNumEnt As Integer) As [Boolean]
+    Public Overloads Function InserirParcelas(ByVal intEmpresa As Integer, ByVal intCotacao As Integer, ByVal intCondPagto As Integer, ByVal intCodForn As Integer, ByVal intParcela As Integer, ByVal dataVencParc As DateTime, ByVal dblValorVenc As [Double], ByVal intNumEnt As Integer) As [Boolean]
 
         Dim response As RestResponse = Nothing
         Try
@@ -1336,7 +1336,7 @@ ByVal bytTipoCot As [Byte], ByVal dblQtdeDig As [Double]) As Boolean
     ''' The delivery date goes as a String and the registration date as a DateTime. Formatting
     ''' strDateEntrega is the caller's job.
     ''' </summary>
-    Public Overloads Function InserirEntrega(ByVal intEmpresa As [Integer], ByVal intCotacao As [Integer], ByVal intCondPagto As [Integer], ByVal intForn As [Integer], ByVal intNumEnt As [Integer], ByVal strDateEntrega As [String], ByVal strUsrCad As [String], ByVal dtDataCad As DateTime, ByVal bytTipoComent As [Byte]) As [Boolean]
+    Public Overloads Function InserirEntrega(ByVal intEmpresa As Integer, ByVal intCotacao As Integer, ByVal intCondPagto As Integer, ByVal intForn As Integer, ByVal intNumEnt As Integer, ByVal strDateEntrega As [String], ByVal strUsrCad As [String], ByVal dtDataCad As DateTime, ByVal bytTipoComent As [Byte]) As [Boolean]
 
         Dim response As RestResponse = Nothing
         Try
@@ -1379,7 +1379,7 @@ ByVal bytTipoCot As [Byte], ByVal dblQtdeDig As [Double]) As Boolean
     ''' Returns the Boolean from the reply. The delivery is identified by num_entrega together with
     ''' the quotation keys.
     ''' </summary>
-    Public Overloads Function DeletaEntrega(ByVal intEmpresa As [Integer], ByVal intForn As [Integer], ByVal intCondPagto As [Integer], ByVal intNumCot As [Integer], ByVal intNumEntrega As [Integer]) As [Boolean]
+    Public Overloads Function DeletaEntrega(ByVal intEmpresa As Integer, ByVal intForn As Integer, ByVal intCondPagto As Integer, ByVal intNumCot As Integer, ByVal intNumEntrega As Integer) As [Boolean]
 
         Dim response As RestResponse = Nothing
         Try
@@ -1414,7 +1414,7 @@ ByVal bytTipoCot As [Byte], ByVal dblQtdeDig As [Double]) As Boolean
     ''' tipo_coment is taken as an Integer here, while the insert and read calls for comments take a
     ''' Byte.
     ''' </summary>
-    Public Overloads Function DeletaComentFornFrete(ByVal intEmpresa As [Integer], ByVal intForn As [Integer], ByVal bytCondPagto As [Byte], ByVal intNumCot As [Integer], ByVal intTipoComent As [Integer]) As [Boolean]
+    Public Overloads Function DeletaComentFornFrete(ByVal intEmpresa As Integer, ByVal intForn As Integer, ByVal bytCondPagto As [Byte], ByVal intNumCot As Integer, ByVal intTipoComent As Integer) As [Boolean]
 
         Dim response As RestResponse = Nothing
         Try
@@ -1448,7 +1448,7 @@ ByVal bytTipoCot As [Byte], ByVal dblQtdeDig As [Double]) As Boolean
     ''' <summary>
     ''' Returns the Boolean from the reply. The quantity goes as a Double.
     ''' </summary>
-    Public Overloads Function InserirItensEntrega(ByVal intEmpresa As [Integer], ByVal intCotacao As [Integer], ByVal bytCondPagto As [Byte], ByVal intForn As [Integer], ByVal intNumEnt As [Integer], ByVal strCodIns As [String], ByVal dblQtde As [Double]) As [Boolean]
+    Public Overloads Function InserirItensEntrega(ByVal intEmpresa As Integer, ByVal intCotacao As Integer, ByVal bytCondPagto As [Byte], ByVal intForn As Integer, ByVal intNumEnt As Integer, ByVal strCodIns As [String], ByVal dblQtde As [Double]) As [Boolean]
 
         Dim response As RestResponse = Nothing
         Try
@@ -1599,7 +1599,7 @@ ByVal bytTipoCot As [Byte], ByVal dblQtdeDig As [Double]) As Boolean
     ''' <summary>
     ''' The item is wrapped in a request object under item_info, not sent as the body itself.
     ''' </summary>
-    Public Function GravarItensCotacao(itemInfo As Models.Cotacao.ItensCotacao) As ResultadoExecucao
+    Public Function GravarItensCotacao(itemInfo As Models.Cotacao.ItensCotacao) As UAUApi.Models.ResultadoExecucao
 
         Dim response As RestResponse = Nothing
         Try
@@ -1709,7 +1709,7 @@ ByVal bytTipoCot As [Byte], ByVal dblQtdeDig As [Double]) As Boolean
     ''' Sends the grouped item and the list of specific-quotation items in one request. The outcome
     ''' is reported through ResultadoExecucao, as in GravarItensCotacao.
     ''' </summary>
-    Public Function GravarItensCotacaoAgrupada(itemInfo As Models.Cotacao.ItensCotacao, listaItensCotacoesEspecificas As List(Of Models.Cotacao.ItensCotacao)) As ResultadoExecucao
+    Public Function GravarItensCotacaoAgrupada(itemInfo As Models.Cotacao.ItensCotacao, listaItensCotacoesEspecificas As List(Of Models.Cotacao.ItensCotacao)) As UAUApi.Models.ResultadoExecucao
 
         Dim response As RestResponse = Nothing
         Try
@@ -1768,7 +1768,7 @@ ByVal bytTipoCot As [Byte], ByVal dblQtdeDig As [Double]) As Boolean
     ''' The quotation number may be a general or a specific one; the same field carries either. The
     ''' status is an Int32 code passed through unchanged.
     ''' </summary>
-    Public Function AtualizarStatusWebDaCotacao(codigoFornecedor As Int32, codigoEmpresa As Int32, numeroCotacaoGeralOuEspecifica As Int32, statusWeb As Int32) As ResultadoExecucao
+    Public Function AtualizarStatusWebDaCotacao(codigoFornecedor As Int32, codigoEmpresa As Int32, numeroCotacaoGeralOuEspecifica As Int32, statusWeb As Int32) As UAUApi.Models.ResultadoExecucao
 
         Dim response As RestResponse = Nothing
         Try
@@ -1795,7 +1795,7 @@ ByVal bytTipoCot As [Byte], ByVal dblQtdeDig As [Double]) As Boolean
     ''' The interval is sent as ervaloentre_parcelas, the same field name CalcularParcelas uses. The
     ''' outcome goes back through ResultadoExecucao.
     ''' </summary>
-    Public Function GravarParcelasDaCotacao(listaDeParcelas As Parcela_cot(), cotacaoAgrupada As Boolean, intervaloEntreParcelas As Integer, loginUsuario As String) As ResultadoExecucao
+    Public Function GravarParcelasDaCotacao(listaDeParcelas As Parcela_cot(), cotacaoAgrupada As Boolean, intervaloEntreParcelas As Integer, loginUsuario As String) As UAUApi.Models.ResultadoExecucao
 
         Dim response As RestResponse = Nothing
         Try
@@ -1847,7 +1847,7 @@ ByVal bytTipoCot As [Byte], ByVal dblQtdeDig As [Double]) As Boolean
     ''' <summary>
     ''' The comment object is wrapped under info_comentforn_cot. A non-OK status is not raised here.
     ''' </summary>
-    Public Function GravarComentForn(infoComentFornCot As Models.Cotacao.ComentFornCot) As ResultadoExecucao
+    Public Function GravarComentForn(infoComentFornCot As Models.Cotacao.ComentFornCot) As UAUApi.Models.ResultadoExecucao
 
         Dim response As RestResponse = Nothing
         Try
@@ -1899,7 +1899,7 @@ ByVal bytTipoCot As [Byte], ByVal dblQtdeDig As [Double]) As Boolean
     ''' <summary>
     ''' The delivery and its items go out together in one request.
     ''' </summary>
-    Public Function GravarEntregas(infoEntrega As Models.Cotacao.Entrega, listaItensEntrega As Models.Cotacao.ItensEntrega()) As ResultadoExecucao
+    Public Function GravarEntregas(infoEntrega As Models.Cotacao.Entrega, listaItensEntrega As Models.Cotacao.ItensEntrega()) As UAUApi.Models.ResultadoExecucao
 
         Dim response As RestResponse = Nothing
         Try
@@ -2418,7 +2418,7 @@ ByVal bytTipoCot As [Byte], ByVal dblQtdeDig As [Double]) As Boolean
     ''' Sends the whole list in one request and reports the outcome through ResultadoExecucao. This
     ''' method raises nothing for a non-OK status.
     ''' </summary>
-    Public Function AprovarConfirmacaoCotacaoPorObra(listaConfirmarAprovacaoCotacao As List(Of CotacoesConfirmacaoAprovacao)) As ResultadoExecucao
+    Public Function AprovarConfirmacaoCotacaoPorObra(listaConfirmarAprovacaoCotacao As List(Of CotacoesConfirmacaoAprovacao)) As UAUApi.Models.ResultadoExecucao
 
         Dim response As RestResponse = Nothing
         Try

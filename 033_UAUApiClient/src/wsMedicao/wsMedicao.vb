@@ -135,7 +135,7 @@ Namespace wsMedicao
 
             Try
                 Resource = "Medicao\ConsultaMedicoesPendentesPorEmpresaObra"
-                Dim request As New Medicao.ConsultaMedicoesPendentesPorEmpresaObraRequest()
+                Dim request As New Models.Medicao.ConsultaMedicoesPendentesPorEmpresaObraRequest()
                 request.usuario = Usuario
                 request.limit = limit
                 request.where_clausule = whereClausule
@@ -168,7 +168,7 @@ Namespace wsMedicao
 
             Try
                 Resource = "Medicao\ConsultaItensMedicoesPendentes"
-                Dim request As New Medicao.ConsultaItensMedicoesPendentesRequest()
+                Dim request As New Models.Medicao.ConsultaItensMedicoesPendentesRequest()
                 request.empresa = Empresa
                 request.contrato = Contrato
                 request.cod_medicao = CodMedicao
@@ -196,7 +196,7 @@ Namespace wsMedicao
 
             Try
                 Resource = "Medicao\ConsultaAprovacaoMedicao"
-                Dim request As New Medicao.ConsultaAprovacaoMedicaoRequest()
+                Dim request As New Models.Medicao.ConsultaAprovacaoMedicaoRequest()
                 request.empresa = Empresa
                 request.contrato = Contrato
                 request.cod_medicao = CodMedicao
@@ -316,7 +316,7 @@ Namespace wsMedicao
                 ' The measurement goes in cod_medicao here. ValidarAprovacaoMedicaoContrato and
                 ' ConsultarAprovacaoMedicaoPorUsuario use codigo_medicao instead, so set the field
                 ' the model defines.
-                Dim request As New Medicao.AprovaMedicaoRequest()
+                Dim request As New Models.Medicao.AprovaMedicaoRequest()
                 request.empresa = Empresa
                 request.contrato = Contrato
                 request.cod_medicao = CodMedicao
@@ -373,7 +373,7 @@ Namespace wsMedicao
 
             Try
                 Resource = "Medicao\ValidaAprovacaoMedicao"
-                Dim request As New Medicao.ValidaAprovacaoMedicaoRequest()
+                Dim request As New Models.Medicao.ValidaAprovacaoMedicaoRequest()
                 request.empresa = Empresa
                 request.contrato = Contrato
                 request.cod_medicao = CodMedicao
@@ -404,7 +404,7 @@ Namespace wsMedicao
 
             Try
                 Resource = "Medicao\ValidarAprovacaoMedicaoContrato"
-                Dim request As New Medicao.ValidarAprovacaoMedicaoContratoRequest()
+                Dim request As New Models.Medicao.ValidarAprovacaoMedicaoContratoRequest()
                 request.empresa = Empresa
                 request.contrato = Contrato
                 request.codigo_medicao = CodMedicao
@@ -434,7 +434,7 @@ Namespace wsMedicao
 
             Try
                 Resource = "Medicao\ConsultarAprovacaoMedicaoPorUsuario"
-                Dim request As New Medicao.ConsultarAprovacaoMedicaoPorUsuarioRequest()
+                Dim request As New Models.Medicao.ConsultarAprovacaoMedicaoPorUsuarioRequest()
                 request.empresa = Empresa
                 request.contrato = Contrato
                 request.codigo_medicao = CodMedicao
@@ -460,7 +460,7 @@ Namespace wsMedicao
             Try
                 Resource = "Medicao\AdicionarItemEmMedicaoAberta"
 
-                Dim request As New Medicao.AdicionarItemEmMedicaoAbertaRequest()
+                Dim request As New Models.Medicao.AdicionarItemEmMedicaoAbertaRequest()
                 request.data_add(dt)
 
                 AddJsonBody(request)
@@ -484,7 +484,7 @@ Namespace wsMedicao
         Public Function GerarMedicao(dt As DataTable, acao As Byte) As String
             Try
                 Resource = "Medicao\GerarMedicao"
-                Dim request As New Medicao.GerarMedicaoRequest()
+                Dim request As New Models.Medicao.GerarMedicaoRequest()
                 request.data_add(dt)
                 request.acao = acao
                 AddJsonBody(request)
@@ -504,7 +504,7 @@ Namespace wsMedicao
 
             Try
                 Resource = "Medicao\BuscarNumeroProximaMedicao"
-                Dim request As New Medicao.BuscarNumeroProximaMedicaoRequest()
+                Dim request As New Models.Medicao.BuscarNumeroProximaMedicaoRequest()
                 request.codigo_empresa = codEmpresa
                 request.codigo_contrato = codContrato
                 AddJsonBody(request)
@@ -551,7 +551,7 @@ Namespace wsMedicao
 
             Try
                 Resource = "Medicao\VerificarSeContratoAprovado"
-                Dim request As New Medicao.VerificarSeContratoAprovadoRequest()
+                Dim request As New Models.Medicao.VerificarSeContratoAprovadoRequest()
                 request.empresa = empresa
                 request.contrato = contrato
                 AddJsonBody(request)
@@ -572,7 +572,7 @@ Namespace wsMedicao
 
             Try
                 Resource = "Medicao\ConsultarFornecedoresMedicao"
-                Dim request As New Medicao.ConsultarFornecedoresMedicaoRequest()
+                Dim request As New Models.Medicao.ConsultarFornecedoresMedicaoRequest()
                 request.empresa = empresa
                 request.contrato = contrato
                 request.codigo_medicao = codMedicao
@@ -626,7 +626,7 @@ Namespace wsMedicao
             Try
                 Resource = "Medicao\ValidarGravarMedicao"
 
-                Dim request As New Medicao.ValidarGravarMedicaoRequest()
+                Dim request As New Models.Medicao.ValidarGravarMedicaoRequest()
                 request.empresa = empresa
                 request.contrato = contrato
                 request.obra = obra
@@ -654,7 +654,7 @@ Namespace wsMedicao
 
             Try
                 Resource = "Medicao\VerificarSeUltimaMedicaoContrato"
-                Dim request As New Medicao.VerificarSeUltimaMedicaoContratoRequest()
+                Dim request As New Models.Medicao.VerificarSeUltimaMedicaoContratoRequest()
                 request.empresa = empresa
                 request.contrato = contrato
                 AddJsonBody(request)
@@ -678,7 +678,7 @@ Namespace wsMedicao
 
             Try
                 Resource = "Medicao\MedicaoPossuiAprovacoes"
-                Dim request As New Medicao.MedicaoPossuiAprovacoesRequest()
+                Dim request As New Models.Medicao.MedicaoPossuiAprovacoesRequest()
                 request.codigo_empresa = codEmpresa
                 request.codigo_contrato = codContrato
                 request.codigo_medicao = codMedicao
@@ -704,7 +704,7 @@ Namespace wsMedicao
 
             Try
                 Resource = "Medicao\RetornarMaiorMedicaoAbertaPorContrato"
-                Dim request As New Medicao.RetornarMaiorMedicaoAbertaPorContratoRequest()
+                Dim request As New Models.Medicao.RetornarMaiorMedicaoAbertaPorContratoRequest()
                 request.codigo_empresa = codEmpresa
                 request.codigo_contrato = codContrato
 
@@ -729,7 +729,7 @@ Namespace wsMedicao
 
             Try
                 Resource = "Medicao\ConsultarAdiantamentosComSaldoParaMedicao"
-                Dim request As New Medicao.ConsultarAdiantamentosComSaldoParaMedicaoRequest()
+                Dim request As New Models.Medicao.ConsultarAdiantamentosComSaldoParaMedicaoRequest()
                 request.codigo_empresa = codEmpresa
                 request.codigo_contrato = codContrato
                 request.codigo_medicao = codMedicao
@@ -756,7 +756,7 @@ Namespace wsMedicao
 
             Try
                 Resource = "Medicao\RetornarAdiantamentosMedicao"
-                Dim request As New Medicao.RetornarAdiantamentosMedicaoRequest()
+                Dim request As New Models.Medicao.RetornarAdiantamentosMedicaoRequest()
                 request.codigo_empresa = codEmpresa
                 request.codigo_contrato = codContrato
                 request.codigo_medicao = codMedicao
@@ -779,7 +779,7 @@ Namespace wsMedicao
 
             Try
                 Resource = "Medicao\ConsultarDescontoMedicao"
-                Dim request As New Medicao.ConsultarDescontoMedicaoRequest()
+                Dim request As New Models.Medicao.ConsultarDescontoMedicaoRequest()
                 request.codigo_empresa = codEmpresa
                 request.codigo_contrato = codContrato
                 request.codigo_medicao = codMedicao
@@ -806,7 +806,7 @@ Namespace wsMedicao
 
             Try
                 Resource = "Medicao\RetornarIdProximoDescMedicao"
-                Dim request As New Medicao.RetornarIdProximoDescMedicaoRequest()
+                Dim request As New Models.Medicao.RetornarIdProximoDescMedicaoRequest()
                 request.codigo_empresa = codEmpresa
                 request.codigo_contrato = codContrato
                 request.codigo_medicao = codMedicao
@@ -993,7 +993,7 @@ Namespace wsMedicao
 
             Try
                 Resource = "Medicao\ConsultarStatusContratoMedicao"
-                Dim request As New Medicao.ConsultarStatusContratoMedicaoRequest()
+                Dim request As New Models.Medicao.ConsultarStatusContratoMedicaoRequest()
                 request.codigo_empresa = codEmpresa
                 request.codigo_contrato = codContrato
                 request.codigo_medicao = codMedicao
@@ -1022,7 +1022,7 @@ Namespace wsMedicao
 
             Try
                 Resource = "Medicao\ValidarPemissao"
-                Dim request As New Medicao.ValidarPemissaoRequest()
+                Dim request As New Models.Medicao.ValidarPemissaoRequest()
                 request.codigo_empresa = codEmpresa
                 request.codigo_obra = codObra
                 request.tipo_perm = tipoPerm
@@ -1049,7 +1049,7 @@ Namespace wsMedicao
 
             Try
                 Resource = "Medicao\EfetivaExclusaoItensMedicao"
-                Dim request As New Medicao.EfetivaExclusaoItensMedicaoRequest()
+                Dim request As New Models.Medicao.EfetivaExclusaoItensMedicaoRequest()
                 request.data_add(dt)
                 request.formato_preco = formatoPreco
                 AddJsonBody(request)
@@ -1071,7 +1071,7 @@ Namespace wsMedicao
 
             Try
                 Resource = "Medicao\AtualizarAcompDosItensDaMedicao"
-                Dim request As New Medicao.AtualizarAcompItensMedicaoRequest()
+                Dim request As New Models.Medicao.AtualizarAcompItensMedicaoRequest()
                 request.data_add(dt)
                 request.formato_preco = formatoPreco
                 AddJsonBody(request)
@@ -1093,7 +1093,7 @@ Namespace wsMedicao
 
             Try
                 Resource = "Medicao\VerificarSeContratoAtual"
-                Dim request As New Medicao.VerificarSeContratoAtualRequest()
+                Dim request As New Models.Medicao.VerificarSeContratoAtualRequest()
                 request.empresa = empresa
                 request.contrato = contrato
                 AddJsonBody(request)
@@ -1145,7 +1145,7 @@ Namespace wsMedicao
 
             Try
                 Resource = "Medicao\ExcluirAdiantamentoMedicao"
-                Dim request As New Medicao.ExcluirAdiantamentoMedicaoRequest()
+                Dim request As New Models.Medicao.ExcluirAdiantamentoMedicaoRequest()
                 request.codigo_empresa = codEmpresa
                 request.codigo_obra = codObra
                 request.codigo_contrato = codContrato
@@ -1174,7 +1174,7 @@ Namespace wsMedicao
 
             Try
                 Resource = "Medicao\AlterarAdiantamentoMedicao"
-                Dim request As New Medicao.AlterarAdiantamentoMedicaoRequest()
+                Dim request As New Models.Medicao.AlterarAdiantamentoMedicaoRequest()
                 request.codigo_empresa = codEmpresa
                 request.codigo_obra = codObra
                 request.codigo_contrato = codContrato
@@ -1204,7 +1204,7 @@ Namespace wsMedicao
             Try
                 Resource = "Medicao\InserirAdiantamentoMedicao"
 
-                Dim request As New Medicao.InserirAdiantamentoMedicaoRequest()
+                Dim request As New Models.Medicao.InserirAdiantamentoMedicaoRequest()
                 request.codigo_empresa = codEmpresa
                 request.codigo_obra = codObra
                 request.codigo_contrato = codContrato
@@ -1237,7 +1237,7 @@ Namespace wsMedicao
 
             Try
                 Resource = "Medicao\BuscarDptoCargoUsr"
-                Dim request As New Medicao.BuscarDptoCargoUsrRequest
+                Dim request As New Models.Medicao.BuscarDptoCargoUsrRequest
                 request.usuario = usuario
                 AddJsonBody(request)
 
@@ -1261,7 +1261,7 @@ Namespace wsMedicao
 
             Try
                 Resource = "Medicao\verificarMultiplasAprovacoesEmp"
-                Dim request As New Medicao.verificarMultiplasAprovacoesEmpRequest()
+                Dim request As New Models.Medicao.verificarMultiplasAprovacoesEmpRequest()
                 request.empresa = empresa
                 AddJsonBody(request)
 
@@ -1338,7 +1338,7 @@ Namespace wsMedicao
 
             Try
                 Resource = "Medicao\ExcluirDadosMedicao"
-                Dim request As New Medicao.ExcluirMedicaoRequest()
+                Dim request As New Models.Medicao.ExcluirMedicaoRequest()
 
                 ' This model uses PascalCase members (Empresa, Contrato, NumeroMedicao), unlike
                 ' the snake_case fields elsewhere.
@@ -1363,7 +1363,7 @@ Namespace wsMedicao
 
             Try
                 Resource = "Medicao\VerificarControleEmpAprovDeptoMedicao"
-                Dim request As New Medicao.VerificarControleEmpAprovDeptoMedicaoRequest()
+                Dim request As New Models.Medicao.VerificarControleEmpAprovDeptoMedicaoRequest()
                 request.empresa = empresa
                 AddJsonBody(request)
 
@@ -1383,7 +1383,7 @@ Namespace wsMedicao
 
             Try
                 Resource = "Medicao\RetornarValorExcedenteMedicao"
-                Dim request As New Medicao.RetornarValorExcedenteMedicaoRequest()
+                Dim request As New Models.Medicao.RetornarValorExcedenteMedicaoRequest()
                 request.codigo_empresa = codEmpresa
                 request.codigo_contrato = codContrato
                 request.codigo_medicao = codMedicao
@@ -1466,7 +1466,7 @@ Namespace wsMedicao
             Try
                 Resource = "Medicao\ConsultarValoresExcedenteMedicao"
 
-                Dim request As New Medicao.ConsultarValoresExcedenteMedicaoRequest()
+                Dim request As New Models.Medicao.ConsultarValoresExcedenteMedicaoRequest()
                 request.empresa = empresa
                 request.contrato = contrato
 
@@ -1576,7 +1576,7 @@ Namespace wsMedicao
             Try
                 Resource = "Medicao\RetornarDeptoCargoUsuario"
 
-                Dim request As New Medicao.RetornarDeptoCargoUsuarioRequest()
+                Dim request As New Models.Medicao.RetornarDeptoCargoUsuarioRequest()
                 request.codigo_usuario = codUsuario
                 request.codigo_depto = codDepto
                 request.codigo_cargo = codCargo
@@ -1599,7 +1599,7 @@ Namespace wsMedicao
         ''' The caller builds the request, and the body comes back unparsed.
         ''' ContaMedicoesPendentesRequest is reused here on the ContarMedicoes route.
         ''' </summary>
-        Public Function ContarMedicoes(request As Medicao.ContaMedicoesPendentesRequest) As String
+        Public Function ContarMedicoes(request As Models.Medicao.ContaMedicoesPendentesRequest) As String
             Dim response As RestSharp.RestResponse = Nothing
 
             Try
@@ -1621,7 +1621,7 @@ Namespace wsMedicao
         ''' <summary>
         ''' Returns the raw JSON body. Parsing is left to the caller.
         ''' </summary>
-        Public Function RetornarMedicoes(request As Medicao.RetornarMedicoesRequest) As String
+        Public Function RetornarMedicoes(request As Models.Medicao.RetornarMedicoesRequest) As String
             Dim response As RestSharp.RestResponse = Nothing
 
             Try
@@ -1643,7 +1643,7 @@ Namespace wsMedicao
         ''' <summary>
         ''' Returns the raw JSON body. Parsing is left to the caller.
         ''' </summary>
-        Public Function RetornarMedicoesMultiplasEmpresas(request As Medicao.RetornarMedicoesMultiplasEmpresasRequest) As String
+        Public Function RetornarMedicoesMultiplasEmpresas(request As Models.Medicao.RetornarMedicoesMultiplasEmpresasRequest) As String
             Dim response As RestSharp.RestResponse = Nothing
 
             Try
@@ -1666,7 +1666,7 @@ Namespace wsMedicao
         ''' Reuses ConsultaItensMedicoesPendentesRequest from the DataSet query but returns the body
         ''' as text.
         ''' </summary>
-        Public Function RetornarItensMedicao(request As Medicao.ConsultaItensMedicoesPendentesRequest) As String
+        Public Function RetornarItensMedicao(request As Models.Medicao.ConsultaItensMedicoesPendentesRequest) As String
             Dim response As RestSharp.RestResponse = Nothing
 
             Try
@@ -1688,7 +1688,7 @@ Namespace wsMedicao
         ''' <summary>
         ''' RetornarDetalhesMedicao takes the same request type. The two differ only by route.
         ''' </summary>
-        Public Function RetornarAprovacaoMedicao(request As Medicao.ConsultaAprovacaoMedicaoRequest) As String
+        Public Function RetornarAprovacaoMedicao(request As Models.Medicao.ConsultaAprovacaoMedicaoRequest) As String
             Dim response As RestSharp.RestResponse = Nothing
 
             Try
@@ -1710,7 +1710,7 @@ Namespace wsMedicao
         ''' <summary>
         ''' Same request type as RetornarAprovacaoMedicao, sent to a different route.
         ''' </summary>
-        Public Function RetornarDetalhesMedicao(request As Medicao.ConsultaAprovacaoMedicaoRequest) As String
+        Public Function RetornarDetalhesMedicao(request As Models.Medicao.ConsultaAprovacaoMedicaoRequest) As String
             Dim response As RestSharp.RestResponse = Nothing
 
             Try
@@ -1733,7 +1733,7 @@ Namespace wsMedicao
         ''' Raises on any non-200 status, unlike AprovaMedicao, which reports through a
         ''' ResultadoExecucao.
         ''' </summary>
-        Public Function AprovarMedicoes(request As Medicao.AprovaMedicoesRequest) As String
+        Public Function AprovarMedicoes(request As Models.Medicao.AprovaMedicoesRequest) As String
             Dim response As RestSharp.RestResponse = Nothing
 
             Try

@@ -1239,7 +1239,7 @@ Public Class Prospect
         End Try
     End Function
 
-    Public Function ValidarEmailDuplicado(num_ppt As Integer, email_ppt As String) As ResultadoExecucao
+    Public Function ValidarEmailDuplicado(num_ppt As Integer, email_ppt As String) As UAUApi.Models.ResultadoExecucao
         Dim response As RestResponse = Nothing
 
         Try
@@ -2469,7 +2469,7 @@ Public Class Prospect
             Throw
         End Try
     End Function
-    Public Function GerenciarValidacoesCustomizadas(codigoProspect As Integer) As ResultadoExecucao
+    Public Function GerenciarValidacoesCustomizadas(codigoProspect As Integer) As UAUApi.Models.ResultadoExecucao
         Dim response As RestResponse = Nothing
 
         Try

@@ -90,7 +90,7 @@ Namespace wsRevisaoProgramada
         ''' Takes the same three-part key as ObterRevisaoProgramadaPorChave. This one returns a
         ''' typed RevisaoProgramada, and that one returns a DataSet.
         ''' </summary>
-        Public Function ConsultarRevisaoProgramadaPorChave(NumeroRevisao As Integer, CodigoRevisao As Integer, NumeroPatrimonio As Integer) As RevisaoProgramada.RevisaoProgramada
+        Public Function ConsultarRevisaoProgramadaPorChave(NumeroRevisao As Integer, CodigoRevisao As Integer, NumeroPatrimonio As Integer) As Models.RevisaoProgramada.RevisaoProgramada
             Dim response As RestResponse = Nothing
             Try
 
@@ -107,7 +107,7 @@ Namespace wsRevisaoProgramada
                 If response.StatusCode = HttpStatusCode.OK Then
                     ' On OK the body must deserialize to a single object. A JSON null body yields
                     ' Nothing rather than an exception.
-                    Return JsonConvert.DeserializeObject(Of RevisaoProgramada.RevisaoProgramada)(response.Content)
+                    Return JsonConvert.DeserializeObject(Of Models.RevisaoProgramada.RevisaoProgramada)(response.Content)
                 Else
                     Throw WebApiException.CriarException(response)
 
@@ -150,7 +150,7 @@ Namespace wsRevisaoProgramada
         ''' NumeroRevisao is ByRef but is only sent. Any number the service assigns is not written
         ''' back to the caller here.
         ''' </summary>
-        Public Function GravarDadosRevisaoProgramada(DadosRevisaoProgramada As RevisaoProgramada.RevisaoProgramada, ByRef NumeroRevisao As Integer) As ResultadoExecucao
+        Public Function GravarDadosRevisaoProgramada(DadosRevisaoProgramada As Models.RevisaoProgramada.RevisaoProgramada, ByRef NumeroRevisao As Integer) As ResultadoExecucao
             Dim response As RestResponse = Nothing
             Try
 
@@ -177,7 +177,7 @@ Namespace wsRevisaoProgramada
         ''' <summary>
         ''' The whole RevisaoProgramada object is sent as the body, not only its key fields.
         ''' </summary>
-        Public Function ExcluirRevisaoProgramada(DadosRevisaoProgramada As RevisaoProgramada.RevisaoProgramada) As ResultadoExecucao
+        Public Function ExcluirRevisaoProgramada(DadosRevisaoProgramada As Models.RevisaoProgramada.RevisaoProgramada) As ResultadoExecucao
             Dim response As RestResponse = Nothing
             Try
 

@@ -181,7 +181,7 @@ Public Class wsVenda
         End Try
     End Function
 
-    Public Function GerarBoletoBancario(ByVal Parcelas() As Venda.ParcelasBoleto, ByVal DataCalculo As Date, ByVal Antecipar As Boolean, ByVal Reajustar As Boolean, ByVal ExcluirBoletoExpirado As Boolean, ByVal FormaArquivoCobranca As Venda.TipoCobrancaBancaria, ByVal BoletoSacadoDetalhado As Boolean, ByVal CarneTresVias As Boolean, ByVal NaoValidarDadosPendentes As Boolean, ByVal AcrescentarResiduo As Boolean, ByVal UsarPadraoBoletoAvulso As Boolean, ByVal AgruparParcelas As Boolean, ByVal FormaAgruparPorVendas As Boolean) As Venda.ParcelasBoletoRetorno
+    Public Function GerarBoletoBancario(ByVal Parcelas() As Models.Venda.ParcelasBoleto, ByVal DataCalculo As Date, ByVal Antecipar As Boolean, ByVal Reajustar As Boolean, ByVal ExcluirBoletoExpirado As Boolean, ByVal FormaArquivoCobranca As Models.Venda.TipoCobrancaBancaria, ByVal BoletoSacadoDetalhado As Boolean, ByVal CarneTresVias As Boolean, ByVal NaoValidarDadosPendentes As Boolean, ByVal AcrescentarResiduo As Boolean, ByVal UsarPadraoBoletoAvulso As Boolean, ByVal AgruparParcelas As Boolean, ByVal FormaAgruparPorVendas As Boolean) As Models.Venda.ParcelasBoletoRetorno
         Dim response As RestResponse = Nothing
         Try
 
@@ -209,7 +209,7 @@ Public Class wsVenda
             response = req.Execute(Me)
 
             If response.StatusCode = System.Net.HttpStatusCode.OK Then
-                Return Newtonsoft.Json.JsonConvert.DeserializeObject(Of Venda.ParcelasBoletoRetorno)(response.Content)
+                Return Newtonsoft.Json.JsonConvert.DeserializeObject(Of Models.Venda.ParcelasBoletoRetorno)(response.Content)
             Else
                 Throw WebApiException.CriarException(response)
             End If
@@ -247,7 +247,7 @@ Public Class wsVenda
         End Try
     End Function
 
-    Public Function AlterarDataProrrogacao(ByVal DadosProrrogacao As Venda.DadosProrrogacao) As UAUApi.Models.ResultadoExecucao
+    Public Function AlterarDataProrrogacao(ByVal DadosProrrogacao As Models.Venda.DadosProrrogacao) As UAUApi.Models.ResultadoExecucao
         Dim response As RestResponse = Nothing
         Try
             Me.Resource = "Venda\AlterarDataProrrogacao"
@@ -367,7 +367,7 @@ Public Class wsVenda
         Try
             Me.Resource = "Venda\BuscarParcelasAReceber"
 
-            Dim req_body As New Venda.BuscarParcelasAReceberRequest
+            Dim req_body As New Models.Venda.BuscarParcelasAReceberRequest
             req_body.empresa = empresa
             req_body.obra = obra
             req_body.num_ven = numVen
@@ -393,7 +393,7 @@ Public Class wsVenda
         Try
             Me.Resource = "Venda\BuscarParcelasRecebidas"
 
-            Dim req_body As New Venda.BuscarParcelasRecebidasRequest
+            Dim req_body As New Models.Venda.BuscarParcelasRecebidasRequest
             req_body.empresa = empresa
             req_body.obra = obra
             req_body.num_ven = numVen
@@ -417,7 +417,7 @@ Public Class wsVenda
         Try
             Me.Resource = "Venda\VendaHistPendente"
 
-            Dim req_body As New Venda.VendaHistPendenteRequest
+            Dim req_body As New Models.Venda.VendaHistPendenteRequest
             req_body.empresa = empresa
             req_body.obra = obra
             req_body.num_ven = numVen
@@ -587,12 +587,12 @@ Public Class wsVenda
         End Try
     End Function
 
-    Public Function ExportarVendasXml(ByVal dadosVendas As Venda.ExportaVendas) As XmlNode
+    Public Function ExportarVendasXml(ByVal dadosVendas As Models.Venda.ExportaVendas) As XmlNode
         Dim response As RestResponse = Nothing
         Try
             Me.Resource = "Venda\ExportarVendasXml"
 
-            Dim req_body As New Venda.ExportarVendasXmlRequest
+            Dim req_body As New Models.Venda.ExportarVendasXmlRequest
             req_body.dados_vendas = dadosVendas
 
             Me.AddJsonBody(req_body)
@@ -612,12 +612,12 @@ Public Class wsVenda
         End Try
     End Function
 
-    Public Function ExportarPessoasDaVendaXml(ByVal listaVendas As List(Of Venda.ChavesVendas)) As XmlNode
+    Public Function ExportarPessoasDaVendaXml(ByVal listaVendas As List(Of Models.Venda.ChavesVendas)) As XmlNode
         Dim response As RestResponse = Nothing
         Try
             Me.Resource = "Venda\ExportarPessoasDaVendaXml"
 
-            Dim req_body As New Venda.ExportarPessoasDaVendaXmlRequest
+            Dim req_body As New Models.Venda.ExportarPessoasDaVendaXmlRequest
             req_body.lista_vendas = listaVendas
 
             Me.AddJsonBody(req_body)
@@ -646,7 +646,7 @@ Public Class wsVenda
 
             Me.Resource = "Venda\RetornaChavesVendasPorPeriodo"
 
-            Dim req_body As New Venda.RetornaChavesVendasPorPeriodoRequest
+            Dim req_body As New Models.Venda.RetornaChavesVendasPorPeriodoRequest
             req_body.data_inicio = dataInicio
             req_body.data_fim = dataFim
             req_body.status_escrituracao = statusEscrituracao
@@ -694,11 +694,11 @@ Public Class wsVenda
         End Try
     End Function
 
-    Public Function ProcessarRecebimentoParcelas(ByVal dtoRecebimento As Venda.DTORecebimentoSimplificado, ByVal dtoFormaPagamento As Venda.DTOFormaPagamento) As UAUApi.Models.ResultadoExecucao
+    Public Function ProcessarRecebimentoParcelas(ByVal dtoRecebimento As Models.Venda.DTORecebimentoSimplificado, ByVal dtoFormaPagamento As Models.Venda.DTOFormaPagamento) As UAUApi.Models.ResultadoExecucao
         Dim response As RestResponse = Nothing
         Try
             Me.Resource = "Venda\ProcessarRecebimentoParcelas"
-            Dim req_body As New Venda.ProcessarRecebimentoParcelasRequest
+            Dim req_body As New Models.Venda.ProcessarRecebimentoParcelasRequest
             req_body.recebimento = dtoRecebimento
             req_body.formaPagamento = dtoFormaPagamento
 

@@ -14,7 +14,7 @@ namespace Talledex.UAU.Injector.Helpers
         {
             get
             {
-                return new Uri(Path.GetDirectoryName(Assembly.GetExecutingAssembly().CodeBase)).LocalPath;
+                return Path.GetDirectoryName(new Uri(Assembly.GetExecutingAssembly().CodeBase).LocalPath);
             }
         }
     }

@@ -36,10 +36,10 @@ namespace Talledex.UAU.ConfigInadimplencia.Gerenciamento
 
                 // The unit of work is opened without IoC and disposed when the block ends, so the
                 // rule lookup uses a connection that belongs to this call.
-                using (var unitOfWork = UauUnitOfWorkEx.SqlNewUnitOfWork(withIoC: false))
+                using (var unitOfWork = UauUnitOfWorkEx.SqlNewUnitOfWork(false))
                 {
                     IRegrasInadimplenciaConfig regraConfig = unitOfWork
-                        .NewService<IRegrasInadimplenciaService>().ConsultarRegraConfiguracaoInadimplencia(idRegra: filtro.Regra.Id_rin);
+                        .NewService<IRegrasInadimplenciaService>().ConsultarRegraConfiguracaoInadimplencia(filtro.Regra.Id_rin);
 
                     // When no configuration exists for the rule id, the list is left unfiltered.
                     if (regraConfig == null)

@@ -1,13 +1,9 @@
 using Talledex.UAU.ConfigInadimplencia.GestaoNegativacao.Gerenciamento.Entidades;
 using Talledex.UAU.ConfigInadimplencia.GestaoNegativacao.Interfaces;
-using Talledex.UAU.ConfigInadimplencia.Interfaces.Configuracao;
-using Talledex.UAU.ConfigInadimplencia.Interfaces.Negativacao;
 using Talledex.UAU.ConfigInadimplencia.Interfaces.Regras;
-using Talledex.UAU.ConfigInadimplencia.Interfaces.Retorno;
 using Talledex.UAU.Dal.Contracts;
 using Talledex.UAU.Dal.Contracts.Services;
 using Talledex.UAU.Dal.Interfaces;
-using Talledex.UAU.Dal.Interfaces.Dao;
 using Talledex.UAU.Dal.Interfaces.Dto;
 using Talledex.UAU.Dal.Interfaces.Entity;
 using Newtonsoft.Json;

@@ -157,7 +157,7 @@ namespace Talledex.UAU.IntegracaoHCMConfig.IntegracaoContabilHCM
         /// Returns every full account matching the short code for that company and year. The result
         /// may be empty or hold more than one entry.
         /// </summary>
-        public IEnumerable<(int ctaRed, string ctaCompReduzido)> BuscaContaCompletaPorContaReduzida(int idEmpresa, int anoLanc, int contaReduzida)
+        public IEnumerable<(int anoLanc, string CodCta_Sap)> BuscaContaCompletaPorContaReduzida(int idEmpresa, int anoLanc, int contaReduzida)
         {
             using (IUauSqlUnitOfWork uow = UauUnitOfWorkEx.SqlNewUnitOfWork())
             {

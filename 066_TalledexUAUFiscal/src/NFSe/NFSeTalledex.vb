@@ -4,7 +4,6 @@ Namespace NFSe
 ''' <summary>
 ''' CLasse principal usada para enviar os dados do XML para os webservices das prefeituras
 ''' </summary>
-<System.Runtime.InteropServices.ClassInterface(System.Runtime.InteropServices.ClassInterfaceType.None)> _
 <ComClass()> Public Class NFSeTalledex
 
     ''' <summary>

@@ -9,7 +9,6 @@ Imports Talledex.UAU.WUI.CaixaDeDialogo
 Imports System.Runtime.InteropServices
 
 Namespace NFe
-<ClassInterface(ClassInterfaceType.None)> _
 <ComClass()> _
 Public Class NFeTalledex
 
@@ -847,7 +846,6 @@ Public Class NFeTalledex
     ''' Collects the keys of the notes to batch. Order is insertion order and duplicates are not
     ''' kept.
     ''' </summary>
-    <ClassInterface(ClassInterfaceType.None)> _
     <ComClass()> _
     Public Class NotasFiscaisLoteNFeInfo
 

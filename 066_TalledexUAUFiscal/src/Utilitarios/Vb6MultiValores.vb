@@ -3,7 +3,6 @@ Namespace Utilitarios
 ''' COM-visible list of strings for legacy clients. All access goes through these methods, and the
 ''' list starts empty.
 ''' </summary>
-<System.Runtime.InteropServices.ClassInterface(System.Runtime.InteropServices.ClassInterfaceType.None)> _
 <ComClass()> _
 Public Class Vb6MultiValores
 #Region "Variáveis privadas"

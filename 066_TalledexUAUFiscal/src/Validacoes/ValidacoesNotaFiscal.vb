@@ -10,7 +10,6 @@ Namespace Validacoes
     ''' signature or overload affects those callers. The only field is valorMaxBD, so every instance
     ''' gives the same results.
     ''' </summary>
-    <ClassInterface(ClassInterfaceType.None)> _
     <ComClass()> _
     <ComVisible(True)> _
     Public Class ValidacoesNotaFiscal

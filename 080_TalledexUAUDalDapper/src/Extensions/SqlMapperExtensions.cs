@@ -88,9 +88,9 @@ namespace Talledex.UAU.Dal.Dapper.Extensions
 
         /// <summary>
         /// Updates every non-key column of the row with the entity's key (or of each item of an
-        /// array or list). True when a row changed.
+        /// array or list). Returns the number of rows changed.
         /// </summary>
-        public static bool Update<T>(this IDbConnection connection, T entityToUpdate, IDbTransaction transaction = null, int? commandTimeout = null) where T : class
+        public static int Update<T>(this IDbConnection connection, T entityToUpdate, IDbTransaction transaction = null, int? commandTimeout = null) where T : class
         {
             if (entityToUpdate == null)
                 throw new ArgumentNullException(nameof(entityToUpdate));
@@ -99,20 +99,20 @@ namespace Talledex.UAU.Dal.Dapper.Extensions
             var map = TableMap.For(type);
             map.RequireKeys();
             if (!map.UpdateColumns.Any())
-                return false;
+                return 0;
 
             var sql = Adapter.UpdateSql(GetTableName(type), map);
             var changed = 0;
             foreach (var item in Items(entityToUpdate, typeof(T)))
                 changed += connection.Execute(sql, Parameters(item, map.Columns), transaction, commandTimeout);
-            return changed > 0;
+            return changed;
         }
 
         /// <summary>
-        /// Deletes the row with the entity's key (or that of each item of an array or list). True
-        /// when a row was deleted.
+        /// Deletes the row with the entity's key (or that of each item of an array or list).
+        /// Returns the number of rows deleted.
         /// </summary>
-        public static bool Delete<T>(this IDbConnection connection, T entityToDelete, IDbTransaction transaction = null, int? commandTimeout = null) where T : class
+        public static int Delete<T>(this IDbConnection connection, T entityToDelete, IDbTransaction transaction = null, int? commandTimeout = null) where T : class
         {
             if (entityToDelete == null)
                 throw new ArgumentNullException(nameof(entityToDelete));
@@ -125,7 +125,7 @@ namespace Talledex.UAU.Dal.Dapper.Extensions
             var deleted = 0;
             foreach (var item in Items(entityToDelete, typeof(T)))
                 deleted += connection.Execute(sql, Parameters(item, keys), transaction, commandTimeout);
-            return deleted > 0;
+            return deleted;
         }
 
         /// <summary>

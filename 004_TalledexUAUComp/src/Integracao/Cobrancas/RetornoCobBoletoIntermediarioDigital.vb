@@ -9,15 +9,15 @@ Namespace Integracao.Cobrancas
     Public Class RetornoCobBoletoIntermediarioDigital
         Implements Talledex.UAU.Dal.Interfaces.Dto.IResultadoIntermediarioDto
 
-        Public Property Codigo As Integer Implements Dal.Interfaces.Dto.IResultadoIntermediario.Codigo
-        Public Property Sucesso As Boolean Implements Dal.Interfaces.Dto.IResultadoIntermediario.Sucesso
+        Public Property Codigo As Integer Implements Dal.Interfaces.Dto.IResultadoIntermediarioDto.Codigo
+        Public Property Sucesso As Boolean Implements Dal.Interfaces.Dto.IResultadoIntermediarioDto.Sucesso
 
         ''' <summary>
         ''' Both builders start empty, so callers can append without assigning one first.
         ''' </summary>
         Private _mensagens As New System.Text.StringBuilder
         Private _mensagen As String
-        Public Property Mensagem As String Implements Dal.Interfaces.Dto.IResultadoIntermediario.Mensagem
+        Public Property Mensagem As String
             Get
                 ' Joins the accumulated messages and drops any trailing CR, LF or space
                 ' characters. For example, "Falha" & vbCrLf & " " becomes "Falha".
@@ -27,7 +27,7 @@ Namespace Integracao.Cobrancas
                 _mensagen = value
             End Set
         End Property
-        Public Property Mensagens As System.Text.StringBuilder Implements Dal.Interfaces.Dto.IResultadoIntermediario.Mensagens
+        Public Property Mensagens As System.Text.StringBuilder Implements Dal.Interfaces.Dto.IResultadoIntermediarioDto.Mensagens
             Get
                 Return _mensagens
             End Get
@@ -38,7 +38,7 @@ Namespace Integracao.Cobrancas
             End Set
         End Property
         Private _notificacaoErros As New System.Text.StringBuilder
-        Public Property NotificacaoDeErros As System.Text.StringBuilder Implements Dal.Interfaces.Dto.IResultadoIntermediario.NotificacaoDeErros
+        Public Property NotificacaoDeErros As System.Text.StringBuilder Implements Dal.Interfaces.Dto.IResultadoIntermediarioDto.NotificacaoDeErros
             Get
                 Return _notificacaoErros
             End Get
@@ -46,17 +46,17 @@ Namespace Integracao.Cobrancas
                 _notificacaoErros = value
             End Set
         End Property
-        Public Property status As String
+        Public Property status As String Implements Dal.Interfaces.Dto.IResultadoIntermediarioDto.status
 
-        Public Property nossonumero As String
-        Public Property id_unico As String
-        Public Property linkBoleto As String
-        Public Property linhaDigitavel As String
-        Public Property banco_numero As String
-        Public Property boleto_base64 As String
-        Public Property codigo_intermediario As Integer
-        Public Property codigo_de_barras As String
-        Public Property qrcode As String
+        Public Property nossonumero As String Implements Dal.Interfaces.Dto.IResultadoIntermediarioDto.nossonumero
+        Public Property id_unico As String Implements Dal.Interfaces.Dto.IResultadoIntermediarioDto.id_unico
+        Public Property linkBoleto As String Implements Dal.Interfaces.Dto.IResultadoIntermediarioDto.linkBoleto
+        Public Property linhaDigitavel As String Implements Dal.Interfaces.Dto.IResultadoIntermediarioDto.linhaDigitavel
+        Public Property banco_numero As String Implements Dal.Interfaces.Dto.IResultadoIntermediarioDto.banco_numero
+        Public Property boleto_base64 As String Implements Dal.Interfaces.Dto.IResultadoIntermediarioDto.boleto_base64
+        Public Property codigo_intermediario As Integer Implements Dal.Interfaces.Dto.IResultadoIntermediarioDto.codigo_intermediario
+        Public Property codigo_de_barras As String Implements Dal.Interfaces.Dto.IResultadoIntermediarioDto.codigo_de_barras
+        Public Property qrcode As String Implements Dal.Interfaces.Dto.IResultadoIntermediarioDto.qrcode
 
         Public Sub Dispose() Implements Dal.Interfaces.Dto.IResultadoIntermediarioDto.Dispose
             ' Tells the garbage collector not to run a finalizer for this instance once Dispose

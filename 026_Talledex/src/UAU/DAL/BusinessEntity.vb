@@ -598,6 +598,33 @@ Namespace UAU.DAL
             Return CBool(value)
         End Function
 
+
+        ' The same conversions, named with the column they are for.
+        Protected Function SetStringAsString(ByVal columnName As String, ByVal value As String) As String
+            Return SetStringAsString(value)
+        End Function
+        Protected Function SetIntegerAsString(ByVal columnName As String, ByVal value As String) As Integer
+            Return SetIntegerAsString(value)
+        End Function
+        Protected Function SetLongAsString(ByVal columnName As String, ByVal value As String) As Long
+            Return SetLongAsString(value)
+        End Function
+        Protected Function SetShortAsString(ByVal columnName As String, ByVal value As String) As Short
+            Return SetShortAsString(value)
+        End Function
+        Protected Function SetByteAsString(ByVal columnName As String, ByVal value As String) As Byte
+            Return SetByteAsString(value)
+        End Function
+        Protected Function SetDoubleAsString(ByVal columnName As String, ByVal value As String) As Double
+            Return SetDoubleAsString(value)
+        End Function
+        Protected Function SetDateTimeAsString(ByVal columnName As String, ByVal value As String) As DateTime
+            Return SetDateTimeAsString(value)
+        End Function
+        Protected Function SetBooleanAsString(ByVal columnName As String, ByVal value As String) As Boolean
+            Return SetBooleanAsString(value)
+        End Function
+
 #End Region
 
 #Region "DataTable and items"

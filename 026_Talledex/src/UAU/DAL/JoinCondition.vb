@@ -30,7 +30,7 @@ Public Class JoinCondition
   ''' </param>
   ''' <param name="nomeAlias"> Alias da tabela Joinada
   ''' </param>
-    Public Sub New(ByVal column As String, ByVal param As UAUADODB.Parameter, ByVal sJoinColumn As String,
+    Public Sub New(ByVal column As String, ByVal param As UAUADODB.Parameter, Optional ByVal sJoinColumn As String = Nothing,
                    Optional ByVal [Operator] As Operand = Operand.Equal,
                    Optional ByVal useParameter As Boolean = False,
                    Optional ByVal valorParam As Object = Nothing,

@@ -404,7 +404,7 @@ namespace Talledex.UAU.ConfigInadimplencia.GestaoNegativacao.Configuracao
                             usuario.DtCadastro = u.DtCadastro;
 
                             return usuario;
-                        }).ToList();
+                        }).ToList<IUsuarioOperadorDTO>();
                     }
 
                     return inadimplenciaOperador;
@@ -479,7 +479,7 @@ namespace Talledex.UAU.ConfigInadimplencia.GestaoNegativacao.Configuracao
                                                          usuarioOperador.DtCadastro = u.DtCadastro;
 
                                                          return usuarioOperador;
-                                                     }).ToList();
+                                                     }).ToList<IUsuarioOperadorDTO>();
                                                  }
 
                                                  return operador;
@@ -1691,22 +1691,22 @@ namespace Talledex.UAU.ConfigInadimplencia.GestaoNegativacao.Configuracao
 
                         for (int i = 0; i < configuracoesAntigasSpcBV.Count(); i++)
                         {
-                            SPCBoaVistaDTO infoConfigAntigoSpcBv = new SPCBoaVistaDTO();
+                            SPCBoaVistaDTO infoConfigAntigoSpcBvItem = new SPCBoaVistaDTO();
 
-                            infoConfigAntigoSpcBv = JsonConvert.DeserializeObject<SPCBoaVistaDTO>(configuracoesAntigasSpcBV[i].Valor_intc);
+                            infoConfigAntigoSpcBvItem = JsonConvert.DeserializeObject<SPCBoaVistaDTO>(configuracoesAntigasSpcBV[i].Valor_intc);
 
                             // SPC Boa Vista operators are unique by the pair of requester and
                             // access code. A same requester with a different code becomes a
                             // separate operator.
-                            if (!listaOperadoresAntigoSpcBv.Any(o => o.Solicitante == infoConfigAntigoSpcBv.Solicitante && o.CodAcesso == infoConfigAntigoSpcBv.CodAcesso))
+                            if (!listaOperadoresAntigoSpcBv.Any(o => o.Solicitante == infoConfigAntigoSpcBvItem.Solicitante && o.CodAcesso == infoConfigAntigoSpcBvItem.CodAcesso))
                             {
-                                listaOperadoresAntigoSpcBv.Add(infoConfigAntigoSpcBv);
+                                listaOperadoresAntigoSpcBv.Add(infoConfigAntigoSpcBvItem);
                             }
 
                             infoEmpresa = new InadimplenciaEmpresaDTO();
                             // The old Boa Vista company id is converted to int, as the new company
                             // entries hold an int id.
-                            infoEmpresa.Id = (int)infoConfigAntigoSpcBv.IdEmpresa;
+                            infoEmpresa.Id = (int)infoConfigAntigoSpcBvItem.IdEmpresa;
                             infoEmpresa.UsrCadastro = "SUPORTE";
                             infoEmpresa.DtCadastro = DateTime.Now;
                             listaEmpresas.Add(infoEmpresa);
@@ -1775,12 +1775,12 @@ namespace Talledex.UAU.ConfigInadimplencia.GestaoNegativacao.Configuracao
 
                         for (int i = 0; i < configuracoesAntigasSerasa.Count(); i++)
                         {
-                            SerasaExperianDTO infoConfigAntigoSerasa = new SerasaExperianDTO();
+                            SerasaExperianDTO infoConfigAntigoSerasaItem = new SerasaExperianDTO();
 
-                            infoConfigAntigoSerasa = JsonConvert.DeserializeObject<SerasaExperianDTO>(configuracoesAntigasSerasa[i].Valor_intc);
+                            infoConfigAntigoSerasaItem = JsonConvert.DeserializeObject<SerasaExperianDTO>(configuracoesAntigasSerasa[i].Valor_intc);
 
                             infoEmpresa = new InadimplenciaEmpresaDTO();
-                            infoEmpresa.Id = infoConfigAntigoSerasa.IdEmpresa;
+                            infoEmpresa.Id = infoConfigAntigoSerasaItem.IdEmpresa;
                             infoEmpresa.UsrCadastro = "SUPORTE";
                             infoEmpresa.DtCadastro = DateTime.Now;
                             listaEmpresas.Add(infoEmpresa);

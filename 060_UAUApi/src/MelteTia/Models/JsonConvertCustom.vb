@@ -1,7 +1,7 @@
 Imports Newtonsoft.Json
 Imports Newtonsoft.Json.Linq
 
-Namespace MelteTia.Models
+Namespace UAUApi.Models
     ''' <summary>
     ''' Writes DataTable and DataSet to indented JSON with each column's type, and reads them back
     ''' with the same columns and types.

@@ -1,4 +1,4 @@
-Namespace MelteTia.Models
+Namespace UAUApi.Models
 ''' <summary>
 ''' Codes are Integer and default to 0; descriptive fields are strings defaulting to Nothing.
 ''' </summary>

@@ -3,7 +3,6 @@ Imports Talledex.UAU.Fiscal.Eventos
 
 Namespace MDFe.Notificacao
 
-    <ClassInterface(ClassInterfaceType.None)>
     <ComClass()>
     Public Class MDFeNotificacao
 

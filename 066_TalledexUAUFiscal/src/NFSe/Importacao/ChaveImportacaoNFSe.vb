@@ -6,8 +6,7 @@ Namespace NFSe.Importacao
     ''' Holds the parts of an invoice access key and the full key. Every failed load or build clears
     ''' all fields and sets OperacaoValida False.
     ''' </summary>
-    <ClassInterface(ClassInterfaceType.None),
-    ComClass()>
+    <ComClass()>
     Public Class ChaveImportacaoNFSe
 
         Private CodigoIBGEValue As Integer

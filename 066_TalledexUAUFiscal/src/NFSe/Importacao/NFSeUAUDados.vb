@@ -7,8 +7,7 @@ Namespace NFSe.Importacao
     ''' COM-visible result of importing one invoice. A class built with the parameterless
     ''' constructor has no imported invoice, Sucesso False and an empty key object.
     ''' </summary>
-    <ClassInterface(ClassInterfaceType.None),
-    ComClass()>
+    <ComClass()>
     Public Class NFSeUAUDados
 
         Private SucessoValue As Boolean

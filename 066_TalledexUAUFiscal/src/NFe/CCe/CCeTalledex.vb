@@ -20,7 +20,6 @@ Namespace NFe.CCe
     ''' <remarks>
     ''' </remarks>
     ''' ----------------------------------------------------------------------------
-    <ClassInterface(ClassInterfaceType.None)>
     <ComClass()>
     Public Class CCeTalledex
         Implements IDisposable

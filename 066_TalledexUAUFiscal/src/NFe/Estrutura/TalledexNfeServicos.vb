@@ -62,7 +62,7 @@ Namespace NFe.Estrutura
         ''' <summary>
         ''' Eventos para o acompanhamento da execução das funções.
         ''' </summary>
-        Public ReadOnly Property NFeEventos() As NFTalledexEventos
+        Public ReadOnly Property NFeEventos() As NFTalledexEventos Implements INFeServicos.NFeEventos
             Get
                 Return Me.NFeEventosValue
             End Get
@@ -89,7 +89,7 @@ Namespace NFe.Estrutura
         ''' <summary>
         ''' Informações das mensagens que serão gravadas pela função.
         ''' </summary>
-        Public Property MensagensInfo() As NFeMensagens
+        Public Property MensagensInfo() As NFeMensagens Implements INFeServicos.MensagensInfo
             Get
                 Return Me._MensagensInfo
             End Get
@@ -115,7 +115,7 @@ Namespace NFe.Estrutura
         ''' <summary>
         ''' Nome do certificado digital.
         ''' </summary>
-        Public Property NomeCertificadoDigital() As String
+        Public Property NomeCertificadoDigital() As String Implements INFeServicos.NomeCertificadoDigital
             Get
                 Return Me._NomeCertificadoDigital
             End Get
@@ -128,7 +128,7 @@ Namespace NFe.Estrutura
         ''' <summary>
         ''' Número do PIN do certificado digital para as versões acima da raiz 3.
         ''' </summary>
-        Public Property NumeroPINCertificadoDigital() As String
+        Public Property NumeroPINCertificadoDigital() As String Implements INFeServicos.NumeroPINCertificadoDigital
             Get
                 Return Me._NumeroPINCertificadoDigital
             End Get
@@ -141,7 +141,7 @@ Namespace NFe.Estrutura
         ''' <summary>
         ''' Usuário logado na sessão do UAU.
         ''' </summary>
-        Public Property UsuarioUAU() As String
+        Public Property UsuarioUAU() As String Implements INFeServicos.UsuarioUAU
             Get
                 Return Me._UsuarioUAU
             End Get
@@ -154,7 +154,7 @@ Namespace NFe.Estrutura
         ''' <summary>
         ''' Número da empresa de escrituração de notas fiscais.
         ''' </summary>
-        Public Property EmpresaEscrituracao() As Integer
+        Public Property EmpresaEscrituracao() As Integer Implements INFeServicos.EmpresaEscrituracao
             Get
                 Return Me._EmpresaEscrituracao
             End Get
@@ -1798,7 +1798,7 @@ Namespace NFe.Estrutura
         ''' <summary>
         ''' Alimenta o XML de retorno da carta de correção para ser utilizado pelo sistema.
         ''' </summary>
-        Public Property DocumentoXMLCCeRetorno() As XmlNode
+        Public Property DocumentoXMLCCeRetorno() As XmlNode Implements INFeServicos.DocumentoXMLCCeRetorno
             Get
                 Return Me.DocumentoXMLCCeRetornoValue
             End Get

@@ -2,7 +2,7 @@ Imports System.ComponentModel.DataAnnotations
 Imports FluentValidation
 Imports FluentValidation.Attributes
 
-Namespace MelteTia.Models.BoletoServices
+Namespace UAUApi.Models.BoletoServices
     Public Class ObterLinhaDigitavelRequest
         Public Property codigode_barras As String
     End Class

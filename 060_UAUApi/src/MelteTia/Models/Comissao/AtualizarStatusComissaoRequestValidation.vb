@@ -1,7 +1,7 @@
 Imports FluentValidation
-Imports MelteTia.Models.Comissao
+Imports UAUApi.Models.Comissao
 
-Namespace MelteTia.Models.Comissao
+Namespace UAUApi.Models.Comissao
     ''' <summary>
     ''' Each rule stops at its first failing check, so a field reports one message; failures on
     ''' different fields are all collected together.

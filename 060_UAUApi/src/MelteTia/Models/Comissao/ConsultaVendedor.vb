@@ -1,4 +1,4 @@
-Namespace MelteTia.Models.Comissao
+Namespace UAUApi.Models.Comissao
 
     Public Class ConsultaVendedor
 

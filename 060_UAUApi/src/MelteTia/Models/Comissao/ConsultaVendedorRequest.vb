@@ -1,6 +1,6 @@
 Imports System.ComponentModel.DataAnnotations
 
-Namespace MelteTia.Models.Comissao
+Namespace UAUApi.Models.Comissao
     Public Class ConsultaVendedorRequest
 
         ''' <summary>

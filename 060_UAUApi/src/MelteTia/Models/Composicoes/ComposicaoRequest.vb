@@ -1,6 +1,6 @@
 Imports FluentValidation.Attributes
 
-Namespace MelteTia.Models.Composicoes
+Namespace UAUApi.Models.Composicoes
     ''' <summary>
     ''' Rules for descricao come from ComposicaoRequestValidation.
     ''' </summary>

@@ -1,7 +1,7 @@
 Imports FluentValidation.Attributes
 Imports System.ComponentModel.DataAnnotations
 
-Namespace MelteTia.Models.Composicoes
+Namespace UAUApi.Models.Composicoes
 	''' <summary>
 	''' Ties this model to ComposicoesRequestValidation, so its FluentValidation rules apply
 	''' alongside the Required check below.

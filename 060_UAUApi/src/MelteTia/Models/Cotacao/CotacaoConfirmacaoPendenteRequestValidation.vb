@@ -1,7 +1,7 @@
 Imports FluentValidation
 
 
-Namespace MelteTia.Models.Cotacao
+Namespace UAUApi.Models.Cotacao
     Public Class CotacaoConfirmacaoPendenteRequestValidation
         Inherits AbstractValidator(Of CotacaoConfirmacaoPendenteRequest)
 

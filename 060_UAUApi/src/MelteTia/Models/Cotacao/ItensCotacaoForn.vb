@@ -2,7 +2,7 @@ Imports System.ComponentModel.DataAnnotations
 Imports FluentValidation.Attributes
 Imports Newtonsoft.Json
 
-Namespace MelteTia.Models.Cotacao
+Namespace UAUApi.Models.Cotacao
 
     Public Class ItensCotacaoForn
 
@@ -96,6 +96,7 @@ Namespace MelteTia.Models.Cotacao
         Public Property CondicaoPagamento As String
     End Class
 
+    #If False Then ' repeat of AdicionarFornecedorCotacaoRequest; the copy in AdicionarFornecedorCotacaoRequest.vb is built
     <Validator(GetType(AdicionarFornecedorCotacaoRequestValidation))>
     Public Class AdicionarFornecedorCotacaoRequest
         ''' <summary>
@@ -108,6 +109,7 @@ Namespace MelteTia.Models.Cotacao
         Public Property numeroCotacaoGeral As Integer?
         Public Property empresa As Integer?
     End Class
+    #End If
 
     <Validator(GetType(VerificarEfetivarAprovacaoSimulacaoRequestValidation))>
     Public Class VerificarEfetivarAprovacaoSimulacaoRequest

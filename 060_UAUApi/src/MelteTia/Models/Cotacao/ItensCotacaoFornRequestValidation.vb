@@ -1,6 +1,6 @@
 Imports FluentValidation
 
-Namespace MelteTia.Models.Cotacao
+Namespace UAUApi.Models.Cotacao
     ''' <summary>
     ''' StopOnFirstFailure stops only within one RuleFor, and each rule runs on its own.
     ''' </summary>

@@ -1,4 +1,4 @@
-Namespace MelteTia.Models.DocumentosDigitais
+Namespace UAUApi.Models.DocumentosDigitais
     ''' <summary>
     ''' Carries a workflow's previous and current status codes as plain integers.
     ''' </summary>

@@ -1,4 +1,4 @@
-Namespace MelteTia.Models.DocumentosDigitais
+Namespace UAUApi.Models.DocumentosDigitais
     Public Class CodigoExternoEnvelopeRequest
         ''' <summary>
         ''' The envelope id is text here, unlike the Integer envelope number.

@@ -1,4 +1,4 @@
-Namespace MelteTia.Models.DocumentosDigitais
+Namespace UAUApi.Models.DocumentosDigitais
     Public Class DocumentoEnvelopeRequest
 
         Property DocumentoBase64_envd As String

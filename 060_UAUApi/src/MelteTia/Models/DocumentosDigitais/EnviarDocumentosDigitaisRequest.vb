@@ -1,6 +1,6 @@
 Imports System.ComponentModel.DataAnnotations
 
-Namespace MelteTia.Models.DocumentosDigitais
+Namespace UAUApi.Models.DocumentosDigitais
     Public Class EnviarDocumentosDigitaisRequest
 
         ''' <summary>

@@ -1,4 +1,4 @@
-Namespace MelteTia.Models.DocumentosDigitais
+Namespace UAUApi.Models.DocumentosDigitais
     ''' <summary>
     ''' Assigning Nothing to an Integer gives 0, the same as no initializer.
     ''' </summary>

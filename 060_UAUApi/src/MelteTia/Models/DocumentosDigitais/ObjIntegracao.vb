@@ -1,4 +1,4 @@
-Namespace MelteTia.Models.DocumentosDigitais
+Namespace UAUApi.Models.DocumentosDigitais
     ''' <summary>
     ''' A plain data holder with no validation attributes on its members.
     ''' </summary>

@@ -1,4 +1,4 @@
-Namespace MelteTia.Models.DocumentosDigitais
+Namespace UAUApi.Models.DocumentosDigitais
     Public Class PessoasEvelopeRequest
 
         Property Email_enva As String

@@ -1,4 +1,4 @@
-Namespace MelteTia.Models.Equipamento
+Namespace UAUApi.Models.Equipamento
     ''' <summary>
     ''' Equipment record lookup; only the integer equipment code is carried.
     ''' </summary>

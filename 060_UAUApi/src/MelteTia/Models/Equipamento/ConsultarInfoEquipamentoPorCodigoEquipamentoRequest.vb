@@ -1,4 +1,4 @@
-Namespace MelteTia.Models.Equipamento
+Namespace UAUApi.Models.Equipamento
     ''' <summary>
     ''' Info lookup carries only the integer equipment code, nothing else.
     ''' </summary>

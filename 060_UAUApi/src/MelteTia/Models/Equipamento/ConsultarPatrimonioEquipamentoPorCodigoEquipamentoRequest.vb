@@ -1,4 +1,4 @@
-Namespace MelteTia.Models.Equipamento
+Namespace UAUApi.Models.Equipamento
     ''' <summary>
     ''' Asset lookup keyed only by equipment code, no company or site.
     ''' </summary>

@@ -1,4 +1,4 @@
-Namespace MelteTia.Models.Equipamento
+Namespace UAUApi.Models.Equipamento
     ''' <summary>
     ''' Company code is Short here; the site code is text.
     ''' </summary>

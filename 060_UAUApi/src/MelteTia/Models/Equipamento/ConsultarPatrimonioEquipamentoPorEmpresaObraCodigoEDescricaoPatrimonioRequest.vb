@@ -1,4 +1,4 @@
-Namespace MelteTia.Models.Equipamento
+Namespace UAUApi.Models.Equipamento
     Public Class ConsultarPatrimonioEquipamentoPorEmpresaObraCodigoEDescricaoPatrimonioRequest
         ''' <summary>
         ''' Company code is Integer here, unlike the Short in

@@ -1,4 +1,4 @@
-Namespace MelteTia.Models.Equipamento
+Namespace UAUApi.Models.Equipamento
     Public Class DesfazerVinculoTipoCombustivelComEquipamentoRequest
         ''' <summary>
         ''' Fuel-type code is text while the equipment code is Integer.

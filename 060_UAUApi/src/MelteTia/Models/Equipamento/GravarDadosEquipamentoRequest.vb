@@ -1,6 +1,6 @@
 Imports System.Data
 
-Namespace MelteTia.Models.Equipamento
+Namespace UAUApi.Models.Equipamento
     Public Class GravarDadosEquipamentoRequest
         Public Property info_equipamento As Equipamento
 

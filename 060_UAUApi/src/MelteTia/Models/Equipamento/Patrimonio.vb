@@ -1,4 +1,4 @@
-Namespace MelteTia.Models.Equipamento
+Namespace UAUApi.Models.Equipamento
     ''' <summary>
     ''' Nullable members can report a missing value; plain Double, Byte, Integer, Short and Boolean
     ''' members read as zero or False when unset, so zero cannot be told apart from absent.

@@ -1,6 +1,6 @@
 Imports System.Data
 
-Namespace MelteTia.Models.Equipamento
+Namespace UAUApi.Models.Equipamento
     Public Class VincularOuDesvincularTipoCombustivelAoEquipamentoRequest
         Public Property codigo_equipamento As Integer
 

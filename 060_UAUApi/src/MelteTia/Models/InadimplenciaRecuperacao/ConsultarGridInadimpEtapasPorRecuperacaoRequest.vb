@@ -1,4 +1,4 @@
-Namespace MelteTia.Models.InadimplenciaRecuperacao
+Namespace UAUApi.Models.InadimplenciaRecuperacao
 Public Class ConsultarGridInadimpEtapasPorRecuperacaoRequest
 	Public Property codigo_recup As Integer
 	''' <summary>

@@ -1,4 +1,4 @@
-Namespace MelteTia.Models.InadimplenciaRecuperacao
+Namespace UAUApi.Models.InadimplenciaRecuperacao
 ''' <summary>
 ''' An omitted codigo_recup arrives as 0, the same as an explicit zero.
 ''' </summary>

@@ -1,4 +1,4 @@
-Namespace MelteTia.Models.InadimplenciaRecuperacao
+Namespace UAUApi.Models.InadimplenciaRecuperacao
 ''' <summary>
 ''' codigo_recup reads as 0 when omitted, because an Integer has no null state.
 ''' </summary>

@@ -1,4 +1,4 @@
-Namespace MelteTia.Models.InadimplenciaRecuperacao
+Namespace UAUApi.Models.InadimplenciaRecuperacao
 ''' <summary>
 ''' codigo_etapa and codigo_recup both default to 0 when left out of the body.
 ''' </summary>

@@ -1,4 +1,4 @@
-Namespace MelteTia.Models.InadimplenciaRecuperacao
+Namespace UAUApi.Models.InadimplenciaRecuperacao
 ''' <summary>
 ''' codigo_recup defaults to 0 when the body leaves it out.
 ''' </summary>

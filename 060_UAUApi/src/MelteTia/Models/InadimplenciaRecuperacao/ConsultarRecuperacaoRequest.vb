@@ -1,4 +1,4 @@
-Namespace MelteTia.Models.InadimplenciaRecuperacao
+Namespace UAUApi.Models.InadimplenciaRecuperacao
 ''' <summary>
 ''' Omitted fields keep their defaults: codigo_recup becomes 0 and status takes the enum's zero
 ''' value.

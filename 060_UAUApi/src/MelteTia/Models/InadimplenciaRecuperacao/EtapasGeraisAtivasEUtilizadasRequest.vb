@@ -1,4 +1,4 @@
-Namespace MelteTia.Models.InadimplenciaRecuperacao
+Namespace UAUApi.Models.InadimplenciaRecuperacao
 ''' <summary>
 ''' listaemp_obr is a single string and stays Nothing when the body omits it.
 ''' </summary>

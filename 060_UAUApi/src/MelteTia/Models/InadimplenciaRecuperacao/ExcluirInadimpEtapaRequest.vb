@@ -1,4 +1,4 @@
-Namespace MelteTia.Models.InadimplenciaRecuperacao
+Namespace UAUApi.Models.InadimplenciaRecuperacao
 ''' <summary>
 ''' Carries codigo_etapa and codigo_recup, and either one arrives as 0 when omitted.
 ''' </summary>

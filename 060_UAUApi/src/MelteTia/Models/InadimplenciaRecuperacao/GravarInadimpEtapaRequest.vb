@@ -1,4 +1,4 @@
-Namespace MelteTia.Models.InadimplenciaRecuperacao
+Namespace UAUApi.Models.InadimplenciaRecuperacao
 ''' <summary>
 ''' Omitted dates become Date.MinValue, and the two Byte flags can hold only 0 to 255.
 ''' </summary>

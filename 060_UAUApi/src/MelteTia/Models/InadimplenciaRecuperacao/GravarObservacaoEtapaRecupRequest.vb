@@ -1,4 +1,4 @@
-Namespace MelteTia.Models.InadimplenciaRecuperacao
+Namespace UAUApi.Models.InadimplenciaRecuperacao
 ''' <summary>
 ''' data_cadastro becomes Date.MinValue when omitted, and the three codes default to 0.
 ''' </summary>

@@ -1,4 +1,4 @@
-Namespace MelteTia.Models.InadimplenciaRecuperacao
+Namespace UAUApi.Models.InadimplenciaRecuperacao
 ''' <summary>
 ''' codigo_recup is Integer, so an omitted value arrives as 0 rather than Nothing.
 ''' </summary>

@@ -1,4 +1,4 @@
-Namespace MelteTia.Models.InsumosGeral
+Namespace UAUApi.Models.InsumosGeral
 ''' <summary>
 ''' codigosub_grupo is 0 when omitted, and both filter enums take their zero value.
 ''' </summary>

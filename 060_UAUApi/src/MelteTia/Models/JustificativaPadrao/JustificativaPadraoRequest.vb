@@ -1,4 +1,4 @@
-Namespace MelteTia.Models.JustificativaPadrao
+Namespace UAUApi.Models.JustificativaPadrao
     ''' <summary>
     ''' Plain integer filters with no validator attached. A missing value binds as 0.
     ''' </summary>

@@ -1,8 +1,8 @@
 Imports FluentValidation
-Imports MelteTia.Models.ListaPrecoReferencia
-Imports MelteTia.Models.Lists
+Imports UAUApi.Models.ListaPrecoReferencia
+Imports UAUApi.Models.Lists
 
-Namespace MelteTia.Models.ListaPrecoReferencia
+Namespace UAUApi.Models.ListaPrecoReferencia
 Public Class ConsultarListaPrecoReferenciaRequestValidation
     Inherits AbstractValidator(Of ConsultarListaPrecoReferenciaRequest)
 

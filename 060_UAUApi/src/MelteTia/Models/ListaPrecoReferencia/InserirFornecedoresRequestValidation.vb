@@ -1,6 +1,6 @@
 Imports FluentValidation
 
-Namespace MelteTia.Models.ListaPrecoReferencia
+Namespace UAUApi.Models.ListaPrecoReferencia
     Public Class InserirFornecedoresRequestValidation
         Inherits AbstractValidator(Of ListaFornecedorRequest)
 

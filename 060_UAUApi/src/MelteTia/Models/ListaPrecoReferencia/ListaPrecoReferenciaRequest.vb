@@ -1,6 +1,6 @@
 Imports FluentValidation.Attributes
 
-Namespace MelteTia.Models.ListaPrecoReferencia
+Namespace UAUApi.Models.ListaPrecoReferencia
 
     Public Class ConsultarListaPrecoReferenciaFornPorFornecedorRequest
         Public Property codigo_fornecedor As Integer

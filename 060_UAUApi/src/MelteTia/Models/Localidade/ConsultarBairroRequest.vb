@@ -1,4 +1,4 @@
-Namespace MelteTia.Models.Localidade
+Namespace UAUApi.Models.Localidade
 Public Class ConsultarBairroRequest
     ''' <summary>
     ''' num_cid is a plain Integer; when not sent it defaults to 0.

@@ -1,4 +1,4 @@
-Namespace MelteTia.Models.Localidade
+Namespace UAUApi.Models.Localidade
 ''' <summary>
 ''' Address lookup filters; each string stays Nothing when it is not set.
 ''' </summary>

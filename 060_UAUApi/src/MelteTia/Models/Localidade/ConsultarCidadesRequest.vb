@@ -1,4 +1,4 @@
-Namespace MelteTia.Models.Localidade
+Namespace UAUApi.Models.Localidade
 ''' <summary>
 ''' City lookup filters; any of the three strings may be left as Nothing.
 ''' </summary>

@@ -1,4 +1,4 @@
-Namespace MelteTia.Models.Localidade
+Namespace UAUApi.Models.Localidade
 Public Class ConsultarNacaoRequest
     ''' <summary>
     ''' tipo_busca is a Byte, so it holds 0 to 255 and defaults to 0.

@@ -1,4 +1,4 @@
-Namespace MelteTia.Models.Localidade
+Namespace UAUApi.Models.Localidade
 ''' <summary>
 ''' An omitted enumat_inat keeps the enum's zero value, not Nothing.
 ''' </summary>

@@ -1,6 +1,6 @@
 Imports System.ComponentModel.DataAnnotations
 
-Namespace MelteTia.Models.Localidade
+Namespace UAUApi.Models.Localidade
 Public Class ConsultarSomenteCEPRequest
     ''' <summary>
     ''' Required rejects Nothing and, by default, empty or whitespace-only strings.

@@ -1,4 +1,4 @@
-Namespace MelteTia.Models.Localidade
+Namespace UAUApi.Models.Localidade
 ''' <summary>
 ''' tipo_imovel is a non-nullable Integer, so an omitted value arrives as 0.
 ''' </summary>

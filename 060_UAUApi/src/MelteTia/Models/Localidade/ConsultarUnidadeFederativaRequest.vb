@@ -1,4 +1,4 @@
-Namespace MelteTia.Models.Localidade
+Namespace UAUApi.Models.Localidade
 ''' <summary>
 ''' estado is the only filter; when not sent it stays Nothing.
 ''' </summary>

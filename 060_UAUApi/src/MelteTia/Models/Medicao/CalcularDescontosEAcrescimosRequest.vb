@@ -1,6 +1,6 @@
 Imports System.ComponentModel.DataAnnotations
 
-Namespace MelteTia.Models.Medicao
+Namespace UAUApi.Models.Medicao
 Public Class CalcularDescontosEAcrescimosRequest
   Public Property empresa As Short
   Public Property contrato As Integer

@@ -1,5 +1,5 @@
 Imports FluentValidation
-Namespace MelteTia.Models.Medicao
+Namespace UAUApi.Models.Medicao
     ''' <summary>
     ''' Checks one discount line of a measurement.
     ''' </summary>

@@ -1,6 +1,6 @@
 Imports FluentValidation
 
-Namespace MelteTia.Models.Medicao
+Namespace UAUApi.Models.Medicao
     Public Class ItemMedicaoRequestValidation
         Inherits AbstractValidator(Of ItemMedicaoRequest)
 

@@ -1,6 +1,6 @@
 Imports FluentValidation
 
-Namespace MelteTia.Models.Medicao
+Namespace UAUApi.Models.Medicao
     ''' <summary>
     ''' Each rule is wrapped in When so that it runs only for the case it checks. A request that
     ''' meets every rule produces no messages.

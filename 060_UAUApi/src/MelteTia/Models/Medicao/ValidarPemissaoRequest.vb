@@ -1,4 +1,4 @@
-Namespace MelteTia.Models.Medicao
+Namespace UAUApi.Models.Medicao
 Public Class ValidarPemissaoRequest
   Public Property codigo_empresa As Integer
   ''' <summary>

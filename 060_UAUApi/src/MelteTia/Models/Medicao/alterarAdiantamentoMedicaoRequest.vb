@@ -1,4 +1,4 @@
-Namespace MelteTia.Models.Medicao
+Namespace UAUApi.Models.Medicao
 ''' <summary>
 ''' Same fields as the advance deletion request; only the class name differs.
 ''' </summary>

@@ -1,6 +1,6 @@
 Imports System.ComponentModel.DataAnnotations
 
-Namespace MelteTia.Models.Medicao
+Namespace UAUApi.Models.Medicao
 Public Class AtualizarAcompItensMedicaoRequest
   Private dtValue As DataTable
 

@@ -1,4 +1,4 @@
-Namespace MelteTia.Models.Medicao
+Namespace UAUApi.Models.Medicao
 Public Class BuscarDptoCargoUsrRequest
   ''' <summary>
   ''' This class declares no validation, so a null or empty usuario still binds.

@@ -1,6 +1,6 @@
 Imports System.ComponentModel.DataAnnotations
 
-Namespace MelteTia.Models.Medicao
+Namespace UAUApi.Models.Medicao
   ''' <summary>
   ''' Same five fields as the discount and combined discount-and-surcharge requests.
   ''' </summary>

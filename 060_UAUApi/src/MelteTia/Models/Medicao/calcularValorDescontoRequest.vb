@@ -1,6 +1,6 @@
 Imports System.ComponentModel.DataAnnotations
 
-Namespace MelteTia.Models.Medicao
+Namespace UAUApi.Models.Medicao
 ''' <summary>
 ''' empresa is a Short, so company codes above 32767 do not fit.
 ''' </summary>

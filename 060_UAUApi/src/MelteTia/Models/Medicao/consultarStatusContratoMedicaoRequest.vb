@@ -1,4 +1,4 @@
-Namespace MelteTia.Models.Medicao
+Namespace UAUApi.Models.Medicao
 ''' <summary>
 ''' Uses Integer codigo_ fields, unlike the Short empresa in the calculation requests.
 ''' </summary>

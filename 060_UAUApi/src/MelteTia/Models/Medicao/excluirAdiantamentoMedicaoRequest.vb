@@ -1,4 +1,4 @@
-Namespace MelteTia.Models.Medicao
+Namespace UAUApi.Models.Medicao
 Public Class ExcluirAdiantamentoMedicaoRequest
   Public Property codigo_empresa As Short
   Public Property codigo_obra As String

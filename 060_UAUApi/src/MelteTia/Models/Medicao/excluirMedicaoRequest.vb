@@ -1,12 +1,12 @@
 Imports System.ComponentModel.DataAnnotations
 Imports FluentValidation.Attributes
 
-Namespace MelteTia.Models.Medicao
+Namespace UAUApi.Models.Medicao
 ''' <summary>
 ''' The rules come from ExcluirMedicaoRequestValidation, which FluentValidation locates through this
 ''' attribute.
 ''' </summary>
-<Validator(GetType(MelteTia.Models.Medicao.ExcluirMedicaoRequestValidation))>
+<Validator(GetType(Global.UAUApi.Models.Medicao.ExcluirMedicaoRequestValidation))>
 Public Class ExcluirMedicaoRequest
     <Required>
     Public Property Empresa As Integer

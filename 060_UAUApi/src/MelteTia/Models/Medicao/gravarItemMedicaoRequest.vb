@@ -1,4 +1,4 @@
-Namespace MelteTia.Models.Medicao
+Namespace UAUApi.Models.Medicao
 Public Class GravarItemMedicaoRequest
   Public Property empresa As Short
   Public Property obra As String

@@ -1,4 +1,4 @@
-Namespace MelteTia.Models.Medicao
+Namespace UAUApi.Models.Medicao
 ''' <summary>
 ''' All three keys are Integer, unlike the Short empresa used elsewhere.
 ''' </summary>

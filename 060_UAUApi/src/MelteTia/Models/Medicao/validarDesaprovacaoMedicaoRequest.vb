@@ -1,4 +1,4 @@
-Namespace MelteTia.Models.Medicao
+Namespace UAUApi.Models.Medicao
 Public Class ValidarDesaprovacaoMedicaoRequest
   Public Property empresa As Integer
   ''' <summary>

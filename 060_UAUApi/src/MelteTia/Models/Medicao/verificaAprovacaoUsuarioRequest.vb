@@ -1,4 +1,4 @@
-Namespace MelteTia.Models.Medicao
+Namespace UAUApi.Models.Medicao
 Public Class VerificaAprovacaoUsuarioRequest
   Public Property empresa As Short
   Public Property contrato As Integer

@@ -1,4 +1,4 @@
-Namespace MelteTia.Models.Medicao
+Namespace UAUApi.Models.Medicao
 Public Class verificarMultiplasAprovacoesEmpRequest
   ''' <summary>
   ''' empresa is the only field; as a Short it holds codes up to 32767.

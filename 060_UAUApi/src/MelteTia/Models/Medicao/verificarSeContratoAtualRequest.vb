@@ -1,4 +1,4 @@
-Namespace MelteTia.Models.Medicao
+Namespace UAUApi.Models.Medicao
 ''' <summary>
 ''' empresa is a Short and contrato an Integer, so empresa fits only codes up to 32767.
 ''' </summary>

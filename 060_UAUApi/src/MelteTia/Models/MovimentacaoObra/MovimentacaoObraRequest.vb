@@ -1,7 +1,7 @@
 Imports System.ComponentModel.DataAnnotations
 Imports FluentValidation.Attributes
 
-Namespace MelteTia.Models.MovimentacaoObra
+Namespace UAUApi.Models.MovimentacaoObra
     ''' <summary>
     ''' This attribute ties the request to MovimentacaoObraRequestValidation so FluentValidation can
     ''' find its validator.

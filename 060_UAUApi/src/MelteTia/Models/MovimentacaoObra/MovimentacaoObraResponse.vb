@@ -1,6 +1,6 @@
 Imports System.ComponentModel.DataAnnotations
 
-Namespace MelteTia.Models.MovimentacaoObra
+Namespace UAUApi.Models.MovimentacaoObra
     ''' <summary>
     ''' Describes how one employee's rubric for a payroll month was allocated to a company and site,
     ''' plus the reasons sites failed validation. Proporcao is a Double, so a value such as 66,66 is

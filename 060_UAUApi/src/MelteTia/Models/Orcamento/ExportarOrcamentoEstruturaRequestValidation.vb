@@ -1,6 +1,6 @@
 Imports FluentValidation
 
-Namespace MelteTia.Models.Orcamento
+Namespace UAUApi.Models.Orcamento
     ''' <summary>
     ''' Each RuleFor runs independently, so one invalid request can report failures for company,
     ''' site and budget together.

@@ -1,4 +1,4 @@
-Namespace MelteTia.Models.Orcamento
+Namespace UAUApi.Models.Orcamento
     ''' <summary>
     ''' One budget worksheet row. Dates and some codes are plain strings, so nothing here parses or
     ''' checks their format.

@@ -1,4 +1,4 @@
-Namespace MelteTia.Models.PedidoCompra
+Namespace UAUApi.Models.PedidoCompra
     Public Class BuscarCapInsGeralRequest
         ''' <summary>
         ''' A single insumo code string that stays Nothing when not supplied.

@@ -1,4 +1,4 @@
-Namespace MelteTia.Models.PedidoCompra
+Namespace UAUApi.Models.PedidoCompra
     Public Class BuscarCapRequest
         ''' <summary>
         ''' A single filter string with no company or project scope.

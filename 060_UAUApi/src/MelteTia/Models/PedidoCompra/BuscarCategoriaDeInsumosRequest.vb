@@ -1,4 +1,4 @@
-Namespace MelteTia.Models.PedidoCompra
+Namespace UAUApi.Models.PedidoCompra
     Public Class BuscarCategoriaDeInsumosRequest
         ''' <summary>
         ''' This is like ConsultaCategoriaDeInsumosRequest but without opcaode_busca.

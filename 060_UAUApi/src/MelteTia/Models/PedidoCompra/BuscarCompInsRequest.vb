@@ -1,4 +1,4 @@
-Namespace MelteTia.Models.PedidoCompra
+Namespace UAUApi.Models.PedidoCompra
     Public Class BuscarCompInsRequest
         ''' <summary>
         ''' This has exactly the same fields and types as BuscarSiPendRequest.

@@ -1,4 +1,4 @@
-Namespace MelteTia.Models.PedidoCompra
+Namespace UAUApi.Models.PedidoCompra
     Public Class BuscarInsumosGeralLikeRequest
         ''' <summary>
         ''' byttipo_consulta and campos_ret are strings, as in BuscarSiPendLikeRequest.

@@ -1,4 +1,4 @@
-Namespace MelteTia.Models.PedidoCompra
+Namespace UAUApi.Models.PedidoCompra
     Public Class BuscarSiPendRequest
         Public Property codigo_empresa As Short
         Public Property codigo_obra As String

@@ -1,4 +1,4 @@
-Namespace MelteTia.Models.PedidoCompra
+Namespace UAUApi.Models.PedidoCompra
     Public Class CalcularQuantidadeEstoqueInsumoGeralRequest
         ''' <summary>
         ''' Short value type: it holds -32768 to 32767 and is 0 when left unset.

@@ -1,4 +1,4 @@
-Namespace MelteTia.Models.PedidoCompra
+Namespace UAUApi.Models.PedidoCompra
 ''' <summary>
 ''' Two keys holding the same four values compare equal under default Structure equality. Strings
 ''' are compared by content.

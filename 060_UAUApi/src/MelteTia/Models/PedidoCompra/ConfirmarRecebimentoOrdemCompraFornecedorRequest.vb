@@ -1,7 +1,7 @@
 Imports FluentValidation
 Imports FluentValidation.Attributes
 
-Namespace MelteTia.Models.PedidoCompra
+Namespace UAUApi.Models.PedidoCompra
 ''' <summary>
 ''' The rules for these fields live in the named validator class, which this attribute links to the
 ''' type.

@@ -1,4 +1,4 @@
-Namespace MelteTia.Models.PedidoCompra
+Namespace UAUApi.Models.PedidoCompra
     Public Class ConsultarDadosInsumoGeralRequest
         ''' <summary>
         ''' The item list is the only input; there is no company or project code.

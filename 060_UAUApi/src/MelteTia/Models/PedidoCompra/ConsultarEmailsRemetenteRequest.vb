@@ -1,4 +1,4 @@
-Namespace MelteTia.Models.PedidoCompra
+Namespace UAUApi.Models.PedidoCompra
     Public Class ConsultarEmailsRemetenteRequest
         ''' <summary>
         ''' A single login string that stays Nothing when not supplied.

@@ -1,4 +1,4 @@
-Namespace MelteTia.Models.PedidoCompra
+Namespace UAUApi.Models.PedidoCompra
     Public Class ConsultarEnderecoEntregaDaObraRequest
         ''' <summary>
         ''' codigo_empresa is Integer here as well, matching ConsultarObraPorChaveRequest.

@@ -1,4 +1,4 @@
-Namespace MelteTia.Models.PedidoCompra
+Namespace UAUApi.Models.PedidoCompra
     Public Class ConsultarInsumosGeralComQuantidadeEstoqueRequest
         ''' <summary>
         ''' This request adds company and project codes to the fields of

@@ -1,4 +1,4 @@
-Namespace MelteTia.Models.PedidoCompra
+Namespace UAUApi.Models.PedidoCompra
     ''' <summary>
     ''' Both fields are strings, so either one left unset is Nothing rather than an empty string.
     ''' </summary>

@@ -1,7 +1,7 @@
 Imports FluentValidation
 Imports FluentValidation.Attributes
 
-Namespace MelteTia.Models.PedidoCompra
+Namespace UAUApi.Models.PedidoCompra
 ''' <summary>
 ''' An unset codigo_empresa, contrato or item_contrato arrives as 0 and an unset Boolean as False.
 ''' </summary>

@@ -1,4 +1,4 @@
-Namespace MelteTia.Models.PedidoCompra
+Namespace UAUApi.Models.PedidoCompra
     Public Class ConsultarItensContratoRequest
         ''' <summary>
         ''' Both are Integer value types and default to 0 when unset.

@@ -1,7 +1,7 @@
 Imports FluentValidation
 Imports FluentValidation.Attributes
 
-Namespace MelteTia.Models.PedidoCompra
+Namespace UAUApi.Models.PedidoCompra
 ''' <summary>
 ''' Contract and product codes are Integer, while the item, component and insumo codes are String,
 ''' so leading zeros there are kept.

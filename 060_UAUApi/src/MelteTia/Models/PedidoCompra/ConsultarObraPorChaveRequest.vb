@@ -1,4 +1,4 @@
-Namespace MelteTia.Models.PedidoCompra
+Namespace UAUApi.Models.PedidoCompra
     Public Class ConsultarObraPorChaveRequest
         ''' <summary>
         ''' codigo_empresa is Integer here, while most requests in this namespace use Short.

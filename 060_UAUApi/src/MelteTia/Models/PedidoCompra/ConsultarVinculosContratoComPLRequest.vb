@@ -1,7 +1,7 @@
 Imports FluentValidation
 Imports FluentValidation.Attributes
 
-Namespace MelteTia.Models.PedidoCompra
+Namespace UAUApi.Models.PedidoCompra
 ''' <summary>
 ''' An unset Integer key arrives as 0 and an unset String key as Nothing.
 ''' </summary>

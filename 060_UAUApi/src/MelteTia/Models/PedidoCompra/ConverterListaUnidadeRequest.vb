@@ -1,6 +1,6 @@
 Imports System.ComponentModel.DataAnnotations
 
-Namespace MelteTia.Models.PedidoCompra
+Namespace UAUApi.Models.PedidoCompra
     Public Class ConverterListaUnidadeRequest
         ''' <summary>
         ''' This is the list form of ConverterUnidadeRequest's single ConversaoUnidade.

@@ -1,6 +1,6 @@
 Imports System.ComponentModel.DataAnnotations
 
-Namespace MelteTia.Models.PedidoCompra
+Namespace UAUApi.Models.PedidoCompra
     Public Class ConverterUnidadeRequest
         ''' <summary>
         ''' This holds a single conversion; ConverterListaUnidadeRequest takes many of the same

@@ -1,7 +1,7 @@
 Imports System.ComponentModel.DataAnnotations
 Imports FluentValidation
 
-Namespace MelteTia.Models.PedidoCompra
+Namespace UAUApi.Models.PedidoCompra
     ''' <summary>
     ''' Message texts for the validator below. WithMessage copies the string when a validator is
     ''' constructed, so changing a field later affects only validators created afterwards.

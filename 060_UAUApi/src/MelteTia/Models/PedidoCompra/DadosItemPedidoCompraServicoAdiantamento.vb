@@ -3,7 +3,7 @@ Imports FluentValidation
 Imports FluentValidation.Attributes
 Imports System.ComponentModel.DataAnnotations
 
-Namespace MelteTia.Models.PedidoCompra
+Namespace UAUApi.Models.PedidoCompra
 ''' <summary>
 ''' Validator ties this class to its FluentValidation validator. Required cannot reject quantidade,
 ''' origemServico or dataInicio, since value types are never null: an omitted JSON field arrives as

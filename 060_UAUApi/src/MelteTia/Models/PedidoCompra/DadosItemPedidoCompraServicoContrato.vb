@@ -3,7 +3,7 @@ Imports FluentValidation
 Imports FluentValidation.Attributes
 Imports System.ComponentModel.DataAnnotations
 
-Namespace MelteTia.Models.PedidoCompra
+Namespace UAUApi.Models.PedidoCompra
 ''' <summary>
 ''' Validator ties this class to its FluentValidation validator. These are the same service fields
 ''' as the advance item, minus origin, budget, planning and listaVinculo. Required on quantidade and

@@ -3,7 +3,7 @@ Imports FluentValidation
 Imports FluentValidation.Attributes
 Imports System.ComponentModel.DataAnnotations
 
-Namespace MelteTia.Models.PedidoCompra
+Namespace UAUApi.Models.PedidoCompra
 
 ''' <summary>
 ''' Only numeroItemContrato lacks Required. On produtoPl, contratoPl and quantidadeVinculo, Required

@@ -1,4 +1,4 @@
-Namespace MelteTia.Models.PedidoCompra
+Namespace UAUApi.Models.PedidoCompra
     Public Class EnviarEmailPedidoRequest
         ''' <summary>
         ''' login_usuario here matches the field in ConsultarEmailsRemetenteRequest.

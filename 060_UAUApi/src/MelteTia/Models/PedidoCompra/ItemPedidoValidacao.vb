@@ -1,4 +1,4 @@
-Namespace MelteTia.Models.PedidoCompra
+Namespace UAUApi.Models.PedidoCompra
 Public Class ItemPedidoValidacao
 
     Public Property InsumoItemPedido As String

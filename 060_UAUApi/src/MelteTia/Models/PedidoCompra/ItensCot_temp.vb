@@ -1,4 +1,4 @@
-Namespace MelteTia.Models.PedidoCompra
+Namespace UAUApi.Models.PedidoCompra
 ''' <summary>
 ''' Value-type fields without ? fall back to 0, or DateTime.MinValue for DtEntregaOrig_temp, when
 ''' unset, so a zero here cannot be told apart from a missing value. The ? fields can hold Nothing.

@@ -1,4 +1,4 @@
-Namespace MelteTia.Models.PedidoCompra
+Namespace UAUApi.Models.PedidoCompra
     Public Class ObterServicoRequest
         ''' <summary>
         ''' codigo_empresa is a String here, unlike the numeric types used elsewhere.

@@ -1,4 +1,4 @@
-Namespace MelteTia.Models.PedidoCompra
+Namespace UAUApi.Models.PedidoCompra
 
     ''' <summary>
     ''' Departamento and Cargo are sent once for the whole batch. Pedidos has no initializer and is

@@ -1,7 +1,7 @@
 Imports FluentValidation
 Imports FluentValidation.Attributes
 
-Namespace MelteTia.Models.PedidoCompra
+Namespace UAUApi.Models.PedidoCompra
 ''' <summary>
 ''' An unset codigo_empresa arrives as 0, and unset strings as Nothing.
 ''' </summary>

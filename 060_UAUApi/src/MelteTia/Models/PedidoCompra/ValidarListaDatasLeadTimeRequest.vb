@@ -1,6 +1,6 @@
 Imports System.ComponentModel.DataAnnotations
 
-Namespace MelteTia.Models.PedidoCompra
+Namespace UAUApi.Models.PedidoCompra
     Public Class ValidarListaDatasLeadTimeRequest
         ''' <summary>
         ''' A list of ItemPedidoValidacao that is Nothing when unset, which is not the same as an

@@ -1,6 +1,6 @@
 Imports System.ComponentModel.DataAnnotations
 
-Namespace MelteTia.Models.PedidoCompra
+Namespace UAUApi.Models.PedidoCompra
     Public Class ValidarListaTipoPedidoLeadTimeAprovacaoRequest
         ''' <summary>
         ''' This takes the same item type and fields as ValidarListaDatasLeadTimeRequest.

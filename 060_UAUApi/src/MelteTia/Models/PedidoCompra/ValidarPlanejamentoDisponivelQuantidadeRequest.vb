@@ -1,6 +1,6 @@
 Imports System.ComponentModel.DataAnnotations
 
-Namespace MelteTia.Models.PedidoCompra
+Namespace UAUApi.Models.PedidoCompra
     Public Class ValidarPlanejamentoDisponivelQuantidadeRequest
         Public Property codigo_empresa As Short
         Public Property codigo_obra As String

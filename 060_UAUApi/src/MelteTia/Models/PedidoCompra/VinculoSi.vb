@@ -3,7 +3,7 @@ Imports FluentValidation.Attributes
 Imports System.ComponentModel.DataAnnotations
 
 
-Namespace MelteTia.Models.PedidoCompra
+Namespace UAUApi.Models.PedidoCompra
 ''' <summary>
 ''' Holds the Si fields, the order item they belong to, and four totals that both constructors leave
 ''' at zero. The parameterless constructor leaves MesSi as DateTime.MinValue and every String as

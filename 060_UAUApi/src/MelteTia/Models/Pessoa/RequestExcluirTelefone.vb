@@ -1,6 +1,6 @@
 Imports FluentValidation.Attributes
 Imports System.ComponentModel.DataAnnotations
-Namespace MelteTia.Models.Pessoa
+Namespace UAUApi.Models.Pessoa
     <Validator(GetType(ExcluirTelefoneRequestValidation))>
     Public Class RequestExcluirTelefone
         ''' <summary>

@@ -1,5 +1,5 @@
 Imports FluentValidation
-Namespace MelteTia.Models.Pessoa
+Namespace UAUApi.Models.Pessoa
 
     ''' <summary>
     ''' The Validator attribute on RequestExcluirTelefone names this class, so the attribute-based

@@ -1,7 +1,7 @@
 Imports FluentValidation
 Imports FluentValidation.Attributes
 Imports System.ComponentModel.DataAnnotations
-Namespace MelteTia.Models.Pessoa
+Namespace UAUApi.Models.Pessoa
 
     ''' <summary>
     ''' This validator checks only Numero.

@@ -3,7 +3,7 @@ Imports FluentValidation.Attributes
 Imports System
 Imports System.ComponentModel.DataAnnotations
 
-Namespace MelteTia.Models.Pessoas
+Namespace UAUApi.Models.Pessoas
     ''' <summary>
     ''' The four fields together identify the bank account to remove.
     ''' </summary>

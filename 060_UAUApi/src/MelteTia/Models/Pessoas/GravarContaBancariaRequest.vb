@@ -3,7 +3,7 @@ Imports FluentValidation.Attributes
 Imports System
 Imports System.ComponentModel.DataAnnotations
 
-Namespace MelteTia.Models.Pessoas
+Namespace UAUApi.Models.Pessoas
     ''' <summary>
     ''' The attribute names the validator that FluentValidation's attribute-based factory runs for
     ''' this model.

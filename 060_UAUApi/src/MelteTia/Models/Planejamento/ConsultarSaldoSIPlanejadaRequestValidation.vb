@@ -1,6 +1,6 @@
 Imports FluentValidation
 
-Namespace MelteTia.Models.Planejamento
+Namespace UAUApi.Models.Planejamento
     Public Class ConsultarSaldoSIPlanejadaRequestValidation
         Inherits AbstractValidator(Of ConsultarSaldoSIPlanejadaRequest)
 

@@ -1,6 +1,6 @@
 Imports FluentValidation
 
-Namespace MelteTia.Models.Planejamento
+Namespace UAUApi.Models.Planejamento
 
     ''' <summary>
     ''' Validator for a request to add a service to an integrated cost plan. Each rule is wrapped in

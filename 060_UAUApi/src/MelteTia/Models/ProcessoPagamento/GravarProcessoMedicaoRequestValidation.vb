@@ -1,6 +1,6 @@
 Imports FluentValidation
 
-Namespace MelteTia.Models.ProcessoPagamento
+Namespace UAUApi.Models.ProcessoPagamento
     Public Class GravarProcessoMedicaoRequestValidation : Inherits AbstractValidator(Of GravarProcessoMedicaoRequest)
 
         Public Sub New()

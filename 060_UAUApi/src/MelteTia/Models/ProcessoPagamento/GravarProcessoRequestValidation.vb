@@ -1,7 +1,7 @@
 Imports FluentValidation
-Imports MelteTia.Models.ProcessoPagamento
+Imports UAUApi.Models.ProcessoPagamento
 
-Namespace MelteTia.Models.ProcessoPagamento
+Namespace UAUApi.Models.ProcessoPagamento
     ''' <summary>
     ''' Validator for GravarProcessoRequest. Every rule is registered in the constructor, including
     ''' those inside When blocks, so one request can collect several messages from unrelated rules.

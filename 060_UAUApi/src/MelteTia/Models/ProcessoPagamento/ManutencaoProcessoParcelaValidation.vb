@@ -1,6 +1,6 @@
 Imports FluentValidation
 
-Namespace MelteTia.Models.ProcessoPagamento
+Namespace UAUApi.Models.ProcessoPagamento
     Public Class ManutencaoProcessoParcelaValidation
         Inherits AbstractValidator(Of ManutencaoProcessoParcela)
 

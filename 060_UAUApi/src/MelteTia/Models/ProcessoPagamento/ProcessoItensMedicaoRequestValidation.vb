@@ -1,7 +1,7 @@
 Imports System.Linq.Expressions
 Imports FluentValidation
 
-Namespace MelteTia.Models.ProcessoPagamento
+Namespace UAUApi.Models.ProcessoPagamento
     ''' <summary>
     ''' Checks one item of a contract measurement. Unlike the plain process item, it also requires
     ''' the contract item number, has no Unidade rule and checks its links with the measurement link

@@ -1,7 +1,7 @@
 Imports System.Linq.Expressions
 Imports FluentValidation
 
-Namespace MelteTia.Models.ProcessoPagamento
+Namespace UAUApi.Models.ProcessoPagamento
     ''' <summary>
     ''' Checks one item of a payment process, including each of its budget-plan links.
     ''' </summary>

@@ -1,7 +1,7 @@
 Imports System.Linq.Expressions
 Imports FluentValidation
 
-Namespace MelteTia.Models.ProcessoPagamento
+Namespace UAUApi.Models.ProcessoPagamento
     ''' <summary>
     ''' Checks one budget-plan link of a process item.
     ''' </summary>

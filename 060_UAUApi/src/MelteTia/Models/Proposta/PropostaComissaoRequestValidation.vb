@@ -1,6 +1,6 @@
 Imports FluentValidation
 
-Namespace MelteTia.Models.Proposta
+Namespace UAUApi.Models.Proposta
 
     Public Class PropostaComissaoRequestValidation
         Inherits AbstractValidator(Of comissaoProposta)

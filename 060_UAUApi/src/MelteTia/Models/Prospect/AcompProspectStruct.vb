@@ -1,5 +1,5 @@
 Imports System.ComponentModel.DataAnnotations
-Namespace MelteTia.Models.Prospect
+Namespace UAUApi.Models.Prospect
 
     ''' <summary>
     ''' Carries the same five key fields as ConsultarAcompanhamentoPorChaveRequest.

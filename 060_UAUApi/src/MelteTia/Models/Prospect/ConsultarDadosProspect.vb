@@ -1,8 +1,8 @@
 Imports System.ComponentModel.DataAnnotations
 Imports Newtonsoft.Json
-Imports MelteTia.Models.Prospect
+Imports UAUApi.Models.Prospect
 
-Namespace MelteTia.Models.Prospect
+Namespace UAUApi.Models.Prospect
 ''' <summary>
 ''' Lookup aggregate with no initializers. Any single record may be Nothing, and each list is
 ''' Nothing rather than empty until assigned.

@@ -1,5 +1,5 @@
 Imports System.ComponentModel.DataAnnotations
-Namespace MelteTia.Models.Prospect
+Namespace UAUApi.Models.Prospect
 
     Public Class ConsultarDocumentosProspectRequest
         Public Property cod_prospect As Integer

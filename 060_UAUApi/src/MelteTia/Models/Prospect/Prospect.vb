@@ -1,7 +1,7 @@
 Imports System.ComponentModel.DataAnnotations
 Imports Newtonsoft.Json
 
-Namespace MelteTia.Models.Prospect
+Namespace UAUApi.Models.Prospect
 Public Class Prospect
     ''' <summary>
     ''' This key is not nullable, unlike the other models, so a missing or null value deserializes

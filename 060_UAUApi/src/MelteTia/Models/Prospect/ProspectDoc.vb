@@ -1,7 +1,7 @@
 Imports System.ComponentModel.DataAnnotations
 Imports Newtonsoft.Json
 
-Namespace MelteTia.Models.Prospect
+Namespace UAUApi.Models.Prospect
 Public Class ProspectDoc
     ''' <summary>
     ''' Ignored in both directions, so it is never taken from the request body and must be set in

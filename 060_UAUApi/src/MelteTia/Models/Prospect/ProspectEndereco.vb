@@ -1,4 +1,4 @@
-Namespace MelteTia.Models.Prospect
+Namespace UAUApi.Models.Prospect
 ''' <summary>
 ''' One shape serves the principal, billing and commercial addresses of ConsultarDadosProspect.
 ''' </summary>

@@ -1,4 +1,4 @@
-Namespace MelteTia.Models.Prospect
+Namespace UAUApi.Models.Prospect
 ''' <summary>
 ''' Every field is nullable, so a value missing from the JSON stays Nothing instead of defaulting to
 ''' zero or False. numeroProspect here may be Nothing, unlike in Prospect.

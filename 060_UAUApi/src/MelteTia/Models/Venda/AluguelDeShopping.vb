@@ -1,4 +1,4 @@
-Namespace MelteTia.Models.Venda
+Namespace UAUApi.Models.Venda
     ''' <summary>
     ''' Shopping-centre rental terms of a sale; holds values only and performs no calculation.
     ''' </summary>

@@ -1,4 +1,4 @@
-Namespace MelteTia.Models.Venda
+Namespace UAUApi.Models.Venda
     Public Class ClienteDaVenda
         Implements IDisposable
         ''' <summary>

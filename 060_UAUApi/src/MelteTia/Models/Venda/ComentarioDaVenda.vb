@@ -1,4 +1,4 @@
-Namespace MelteTia.Models.Venda
+Namespace UAUApi.Models.Venda
     ''' <summary>
     ''' One comment on a sale with its author and date; Data is nullable, so a comment may carry no
     ''' date.

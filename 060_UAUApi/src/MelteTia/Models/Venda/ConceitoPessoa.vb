@@ -1,4 +1,4 @@
-Namespace MelteTia.Models.Venda
+Namespace UAUApi.Models.Venda
     ''' <summary>
     ''' Minimal IPessoa with only code and company name; unlike its neighbours, not disposable.
     ''' </summary>

@@ -1,4 +1,4 @@
-Namespace MelteTia.Models.Venda
+Namespace UAUApi.Models.Venda
     ''' <summary>
     ''' Commission entry of a sale; plain data with no validation, so values are kept exactly as
     ''' assigned.

@@ -1,5 +1,5 @@
 Imports FluentValidation
-Namespace MelteTia.Models.Venda
+Namespace UAUApi.Models.Venda
 
     Public Class DescontoAntecipacaoResumoVendaRequestValidation
         Inherits AbstractValidator(Of DescontoAntecipacaoResumoVendaRequest)

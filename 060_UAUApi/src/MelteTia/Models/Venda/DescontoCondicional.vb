@@ -1,4 +1,4 @@
-Namespace MelteTia.Models.Venda
+Namespace UAUApi.Models.Venda
     ''' <summary>
     ''' Valor is read according to TipoDeValor, and DiaLimite according to ReferenciaDiaLimite; this
     ''' class applies neither.

@@ -1,4 +1,4 @@
-Namespace MelteTia.Models.Venda
+Namespace UAUApi.Models.Venda
     ''' <summary>
     ''' Cost discount on a sale. The three SimNao flags are independent options; nothing here
     ''' applies the charge or pass-on they name.

@@ -1,4 +1,4 @@
-Namespace MelteTia.Models.Venda
+Namespace UAUApi.Models.Venda
     Public Class DescontoDeImposto
         Implements IDisposable
         Public Property TipoImposto As String

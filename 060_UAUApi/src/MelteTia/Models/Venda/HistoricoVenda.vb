@@ -1,4 +1,4 @@
-Namespace MelteTia.Models.Venda
+Namespace UAUApi.Models.Venda
 ''' <summary>
 ''' A sale plus its maintenance record: type, user, date and history number.
 ''' </summary>

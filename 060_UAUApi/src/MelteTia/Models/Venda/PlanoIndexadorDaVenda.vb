@@ -1,4 +1,4 @@
-Namespace MelteTia.Models.Venda
+Namespace UAUApi.Models.Venda
 ''' <summary>
 ''' Only the dispose flag is kept; the class holds no resources, so calling Dispose twice changes
 ''' nothing.

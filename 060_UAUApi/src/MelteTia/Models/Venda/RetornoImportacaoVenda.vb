@@ -1,4 +1,4 @@
-Namespace MelteTia.Models.Venda
+Namespace UAUApi.Models.Venda
 ''' <summary>
 ''' Import result, pairing the XML status and message with the sales list.
 ''' </summary>

@@ -1,4 +1,4 @@
-Namespace MelteTia.Models.Venda
+Namespace UAUApi.Models.Venda
 ''' <summary>
 ''' Plain data holder. Each property implements the IUnidadePersonalizada member of the same name
 ''' with no added logic.

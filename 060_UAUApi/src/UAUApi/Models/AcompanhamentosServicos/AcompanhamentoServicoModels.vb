@@ -5,6 +5,7 @@ Namespace UAUApi.Models.AcompanhamentosServicos
     ''' A progress entry on a contract item. Numeric fields left out of the payload stay 0, and the
     ''' validator below rejects 0 for item_contrato and codAec.
     ''' </summary>
+    #If False Then ' repeat of Avanco; the copy in AcompanhamentoServicoDTO.vb is built
     Public Class Avanco
         Public Property codAec As Integer
         Public Property empresa As Short
@@ -19,6 +20,7 @@ Namespace UAUApi.Models.AcompanhamentosServicos
         Public Property planejado_proposto As String
         Public Property tipo_lancamento As String
     End Class
+    #End If
 
     ''' <summary>
     ''' FluentValidation runs every rule here and returns all failing messages together, so one
@@ -72,11 +74,13 @@ Namespace UAUApi.Models.AcompanhamentosServicos
     ''' <summary>
     ''' Query filter by company, contract and service.
     ''' </summary>
+    #If False Then ' repeat of ConsultarAcompExecContratoPorContratoEServicoRequest; the copy in AcompanhamentoServicoDTO.vb is built
     Public Class ConsultarAcompExecContratoPorContratoEServicoRequest
         Public Property Empresa As Short
         Public Property Contrato As Integer
         Public Property Servico As String
     End Class
+    #End If
 
     Public Class ConsultarAcompExecContratoPorContratoEServicoRequestValidation
         Inherits AbstractValidator(Of ConsultarAcompExecContratoPorContratoEServicoRequest)
@@ -110,11 +114,13 @@ Namespace UAUApi.Models.AcompanhamentosServicos
     ''' <summary>
     ''' Query filter by company and service, with no contract.
     ''' </summary>
+    #If False Then ' repeat of ConsultarAcompExecContratoPorServicoRequest; the copy in AcompanhamentoServicoDTO.vb is built
     Public Class ConsultarAcompExecContratoPorServicoRequest
         Public Property Empresa As Short
 
         Public Property Servico As String
     End Class
+    #End If
 
     Public Class ConsultarAcompExecContratoPorServicoRequestValidation
         Inherits AbstractValidator(Of ConsultarAcompExecContratoPorServicoRequest)
@@ -138,10 +144,12 @@ Namespace UAUApi.Models.AcompanhamentosServicos
     ''' <summary>
     ''' Deletion request identified by user and external integration code.
     ''' </summary>
+    #If False Then ' repeat of ExcluirAcompanhamentoServicoPLRequest; the copy in ExcluirAcompanhamentoServicoPLRequest.vb is built
     Public Class ExcluirAcompanhamentoServicoPLRequest
         Property usuario As String
         Property codExternoIntegracao As String
     End Class
+    #End If
 
     Public Class ExcluirAcompanhamentoServicoPLRequestValidation
         Inherits AbstractValidator(Of ExcluirAcompanhamentoServicoPLRequest)

@@ -45,7 +45,7 @@ Namespace UAUApi.Models.BoletoServices
     End Class
 
     Public Class PDFCarneRequestValidation
-        Inherits AbstractValidator(Of UAUApi.Models.BoletoServices.PDFCarneRequest)
+        Inherits AbstractValidator(Of Global.UAUApi.Models.BoletoServices.PDFCarneRequest)
         Public Sub New()
 
             ' This and the next three rules demand exactly one filter: both missing or both

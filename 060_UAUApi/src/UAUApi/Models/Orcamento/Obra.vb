@@ -4,6 +4,7 @@ Imports System.ComponentModel.DataAnnotations
 
 Namespace UAUApi.Models.Orcamento
 
+    #If False Then ' repeat of ConsultarServicoOrcamentoPorOrcamentoRequest; the copy in ConsultarServicoOrcamentoPorOrcamentoRequest.vb is built
     <Validator(GetType(ConsultarServicoOrcamentoPorOrcamentoRequestValidation))>
     Public Class ConsultarServicoOrcamentoPorOrcamentoRequest
         ''' <summary>
@@ -17,12 +18,15 @@ Namespace UAUApi.Models.Orcamento
         ''' </summary>
         Public Property tipoItem As Byte
     End Class
+    #End If
 
+    #If False Then ' repeat of ExcluirServicoOrcamentoRequest; the copy in ExcluirServicoOrcamentoRequest.vb is built
     <Validator(GetType(ExcluirServicoOrcamentoRequestValidation))>
     Public Class ExcluirServicoOrcamentoRequest
         Inherits ConsultarServicoOrcamentoPorChaveRequest
         Public Property usuario As String
     End Class
+    #End If
 
     <Validator(GetType(InserirServicoOrcamentoRequestValidation))>
     Public Class InserirServicoOrcamentoRequest

@@ -86,6 +86,7 @@ Namespace UAUApi.Models.PedidoCompra
         Private newPropertyValue As String
     End Class
 
+    #If False Then ' repeat of DadosItemPedidoCompraContratoMaterial; the copy in DadosItemPedidoCompraContratoMaterial.vb is built
     <Validator(GetType(DadosItemPedidoCompraContratoMaterialValidation))>
     Public Class DadosItemPedidoCompraContratoMaterial
         <Required> Public Property codigoInsumo As String
@@ -105,6 +106,7 @@ Namespace UAUApi.Models.PedidoCompra
         Public Property codJustificativa As Integer
         Public Property justificativa As String
     End Class
+    #End If
 
     <Validator(GetType(DadosItemPedidoCompraServicoValidation))>
     Public Class DadosItemPedidoCompraServico

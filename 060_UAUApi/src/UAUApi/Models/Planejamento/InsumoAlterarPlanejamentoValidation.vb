@@ -7,7 +7,7 @@ Namespace UAUApi.Models.Planejamento
 ''' </summary>
 Public Class InsumoAlterarPlanejamentoValidation
 
-    Inherits AbstractValidator(Of UAUApi.Models.Planejamento.InsumoAlterarPlanejamento)
+    Inherits AbstractValidator(Of Global.UAUApi.Models.Planejamento.InsumoAlterarPlanejamento)
 
 
     ''' <summary>

@@ -25,7 +25,7 @@ Namespace UAUApi.Models.Proposta
         ''' This starts as an empty list, so Required fails only when null is sent explicitly.
         ''' </summary>
         <Required>
-        Public Property ParcelasGeradas As New List(Of UAUApi.Models.ComissaoHierarquia.ParcelaGerada)
+        Public Property ParcelasGeradas As New List(Of Global.UAUApi.Models.ComissaoHierarquia.ParcelaGerada)
 
         <Required>
         Public Property PorcentagemComissao As Double

@@ -18,7 +18,7 @@ Public Class ConsultarProspectComFiltroRequest
     Public Property ufProsp As String
 End Class
 
-Public Class ConsultarProspectComFiltroRequestValidation : Inherits AbstractValidator(Of UAUApi.Models.Prospect.ConsultarProspectComFiltroRequest)
+Public Class ConsultarProspectComFiltroRequestValidation : Inherits AbstractValidator(Of Global.UAUApi.Models.Prospect.ConsultarProspectComFiltroRequest)
     Public Sub New()
 
         ' NotNull cannot fail on a non-nullable enum; IsInEnum rejects numbers with no defined

@@ -2,7 +2,7 @@ Imports FluentValidation
 Imports UAUApi.Models.Prospect
 
 Namespace UAUApi.Models.Prospect
-Public Class ProspectInteresseBairroRequestValidation : Inherits AbstractValidator(Of UAUApi.Models.Prospect.ProspectInteresseBairro)
+Public Class ProspectInteresseBairroRequestValidation : Inherits AbstractValidator(Of Global.UAUApi.Models.Prospect.ProspectInteresseBairro)
     Public Sub New()
         ' As with products, 0 fails NotEmpty first; negatives get the GreaterThan message.
         Me.RuleFor(Function(x) x.numeroCidade).

@@ -1,7 +1,7 @@
 Imports FluentValidation
 Imports UAUApi.Models.Prospect
 Namespace UAUApi.Models.Prospect
-Public Class ProspectInteresseProdutoRequestValidation : Inherits AbstractValidator(Of UAUApi.Models.Prospect.ProspectInteresseProduto)
+Public Class ProspectInteresseProdutoRequestValidation : Inherits AbstractValidator(Of Global.UAUApi.Models.Prospect.ProspectInteresseProduto)
     Public Sub New()
         ' NotEmpty runs first, so 0 reports the empty message; only negatives reach GreaterThan.
         Me.RuleFor(Function(x) x.numeroProduto).

@@ -1,7 +1,7 @@
 Imports FluentValidation
 Imports UAUApi.Models.Prospect
 Namespace UAUApi.Models.Prospect
-Public Class ProspectTelefoneRequestValidation : Inherits AbstractValidator(Of UAUApi.Models.Prospect.ProspectTelefone)
+Public Class ProspectTelefoneRequestValidation : Inherits AbstractValidator(Of Global.UAUApi.Models.Prospect.ProspectTelefone)
     Public Sub New()
         ' Stop-on-first-failure keeps Nothing from reaching ToString() in Must. Four characters
         ' keep any value within Integer range.

@@ -5,7 +5,6 @@ Namespace EFDREINF.Estrutura.Utilitarios
     ''' <summary>
     ''' Settings for sending one batch, shared with COM callers. Clone is hidden from COM.
     ''' </summary>
-    <ClassInterface(ClassInterfaceType.None)>
     <ComClass>
     Public Class ParametrosEnvioLote
 

@@ -3,7 +3,6 @@ Imports Talledex.UAU.Fiscal.MDFe.ClassesEventos.Modelo
 
 Namespace MDFe.Eventos.Base
 
-    <ClassInterface(ClassInterfaceType.None)>
     <ComClass()>
     Public Class Evento
 

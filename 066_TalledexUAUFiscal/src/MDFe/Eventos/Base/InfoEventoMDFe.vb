@@ -5,7 +5,6 @@ Namespace MDFe.Eventos.Base
     ''' Describes one manifest event: its numeric code, its event code text, its description, the
     ''' class that models it and its general enum id.
     ''' </summary>
-    <ClassInterface(ClassInterfaceType.None)>
     <ComClass()>
     Public Class InfoEventoMDFe
 

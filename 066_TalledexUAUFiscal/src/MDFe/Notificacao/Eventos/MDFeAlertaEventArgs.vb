@@ -3,7 +3,6 @@ Imports Talledex.UAU.Fiscal.Eventos
 
 Namespace MDFe.Notificacao.Eventos
 
-    <ClassInterface(ClassInterfaceType.None)>
     <ComClass()>
     Public Class MDFeAlertaEventArgs
         Inherits BaseEvents.AlertaExecucaoEventArgs

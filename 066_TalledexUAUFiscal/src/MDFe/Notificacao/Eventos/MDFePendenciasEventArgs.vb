@@ -3,7 +3,6 @@ Imports Talledex.UAU.Fiscal.Eventos
 
 Namespace MDFe.Notificacao.Eventos
 
-    <ClassInterface(ClassInterfaceType.None)>
     <ComClass()>
     Public Class MDFePendenciasEventArgs
         Inherits BaseEvents.PendenciasExecucaoEventArgs
@@ -15,7 +14,7 @@ Namespace MDFe.Notificacao.Eventos
 
         ''' <summary>
         ''' The list form lets one event carry several pending issues. Clients read them through the
-        ''' default indexed property and QuantidadeMensagens.
+        ''' indexed Mensagem property and QuantidadeMensagens.
         ''' </summary>
         Public Sub New(ListaMensagens As List(Of String))
             MyBase.New(ListaMensagens)
@@ -27,7 +26,7 @@ Namespace MDFe.Notificacao.Eventos
             End Get
         End Property
 
-        Default Public Overrides ReadOnly Property Mensagem(Index As Integer) As String
+        Public Overrides ReadOnly Property Mensagem(Index As Integer) As String
             Get
                 Return MyBase.Mensagem(Index)
             End Get

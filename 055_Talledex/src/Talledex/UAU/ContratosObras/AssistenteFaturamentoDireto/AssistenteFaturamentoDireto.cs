@@ -12,7 +12,7 @@ namespace Talledex.UAU.ContratosObras.AssistenteFaturamentoDireto
     /// is returned after disposal, so it must not need the unit of work once the method has
     /// returned.
     /// </summary>
-    public class AssistenteFaturamentoDireto : Dal.IAssistenteFaturamentoDireto
+    public class AssistenteFaturamentoDireto : Dal::IAssistenteFaturamentoDireto
     {
         /// <summary>
         /// Passes all filters unchanged to the service. Nothing is checked or defaulted here, so

@@ -1,6 +1,6 @@
 Imports FluentValidation
 
-Namespace MelteTia.Models.Venda.Intermediacao
+Namespace UAUApi.Models.Venda.Intermediacao
     Public Class DadosFiscaisRequestValidation
         Inherits AbstractValidator(Of DadosFiscaisRequest)
 

@@ -1,6 +1,6 @@
 Imports FluentValidation
 
-Namespace MelteTia.Models.Venda.Intermediacao
+Namespace UAUApi.Models.Venda.Intermediacao
     Public Class DadosRelacionamentoRequestValidation
         Inherits AbstractValidator(Of DadosRelacionamentoRequest)
 

@@ -1,6 +1,6 @@
 Imports FluentValidation
 
-Namespace MelteTia.Models.Venda.Intermediacao
+Namespace UAUApi.Models.Venda.Intermediacao
     Public Class IntermediacaoVendaRequestValidation
         Inherits AbstractValidator(Of IntermediacaoVendaRequest)
 

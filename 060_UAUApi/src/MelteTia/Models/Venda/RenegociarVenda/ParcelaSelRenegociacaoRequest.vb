@@ -2,7 +2,7 @@ Imports System.ComponentModel.DataAnnotations
 Imports FluentValidation
 Imports FluentValidation.Attributes
 
-Namespace MelteTia.Models.Venda.RenegociarVenda
+Namespace UAUApi.Models.Venda.RenegociarVenda
 
     ''' <summary>
     ''' The Validator attribute links this request to ParcelaSelRenegociacaoRequestValidation, so

@@ -1,7 +1,7 @@
 Imports FluentValidation
 Imports FluentValidation.Attributes
 
-Namespace MelteTia.Models.Venda.RenegociarVenda
+Namespace UAUApi.Models.Venda.RenegociarVenda
 
     <Validator(GetType(PlanoIndexadorRenegociacaoRequestValidation))>
     Public Class PlanoIndexadorRenegociacaoRequest

@@ -1,7 +1,7 @@
 Imports System.ComponentModel.DataAnnotations
 Imports FluentValidation.Attributes
 
-Namespace MelteTia.Models.Venda.RenegociarVenda
+Namespace UAUApi.Models.Venda.RenegociarVenda
     <Validator(GetType(RenegociarVendaRequestValidation))>
     Public Class RenegociarVendaRequest
 

@@ -1,6 +1,6 @@
 Imports DRADEVIO.ContratosVendas.AppServices.Venda.Request
 Imports FluentValidation
-Namespace MelteTia.Models.Venda.RenegociarVenda
+Namespace UAUApi.Models.Venda.RenegociarVenda
 ''' <summary>
 ''' Checks a renegotiation request; CascadeMode.Stop keeps each rule to its first failure.
 ''' </summary>

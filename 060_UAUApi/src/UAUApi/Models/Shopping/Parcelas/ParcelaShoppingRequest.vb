@@ -6,7 +6,7 @@ Namespace UAUApi.Models.Shopping.Parcelas
     ''' FluentValidation runs ParcelaShoppingRequestValidation for this type; the DataAnnotations
     ''' Required marks below are a separate check.
     ''' </summary>
-    <Validator(GetType(UAUApi.Models.Shopping.Parcelas.ParcelaShoppingRequestValidation))>
+    <Validator(GetType(Global.UAUApi.Models.Shopping.Parcelas.ParcelaShoppingRequestValidation))>
     Public Class ParcelaShoppingRequest
         Implements IDisposable
         Private disposed As Boolean = False
@@ -57,7 +57,7 @@ Namespace UAUApi.Models.Shopping.Parcelas
         ''' An omitted enum value becomes its zero value, which Required accepts.
         ''' </summary>
         <Required()>
-        Public Property ParcelaRecebida As UAUApi.Models.Venda.EnumeradoresVenda.SimNao
+        Public Property ParcelaRecebida As Global.UAUApi.Models.Venda.EnumeradoresVenda.SimNao
 
         <Required()>
         Public Property ValorPrincipal As Decimal
@@ -91,10 +91,10 @@ Namespace UAUApi.Models.Shopping.Parcelas
         Public Property IndiceReajuste As String
 
         <Required()>
-        Public Property Amortizacao As UAUApi.Models.Venda.EnumeradoresVenda.TipoDeAmortizacao
+        Public Property Amortizacao As Global.UAUApi.Models.Venda.EnumeradoresVenda.TipoDeAmortizacao
 
         <Required()>
-        Public Property BeginEndPrice As UAUApi.Models.Venda.EnumeradoresVenda.ReferenciaDeAmortizacao
+        Public Property BeginEndPrice As Global.UAUApi.Models.Venda.EnumeradoresVenda.ReferenciaDeAmortizacao
 
         <Required()>
         Public Property DataInicioReajuste As Date?
@@ -112,7 +112,7 @@ Namespace UAUApi.Models.Shopping.Parcelas
         Public Property GrupoPlanoIndexador As Integer
 
         <Required()>
-        Public Property CobrarJurosPrimeiroPeriodo As UAUApi.Models.Venda.EnumeradoresVenda.SimNao
+        Public Property CobrarJurosPrimeiroPeriodo As Global.UAUApi.Models.Venda.EnumeradoresVenda.SimNao
 
         ''' <summary>
         ''' Optional, unlike DataInicioReajuste; Nothing passes the DataAnnotations check.
@@ -128,11 +128,11 @@ Namespace UAUApi.Models.Shopping.Parcelas
 
         Public Property ContaDeposito As String
 
-        Public Property Depositado As UAUApi.Models.Venda.EnumeradoresVenda.SimNao
+        Public Property Depositado As Global.UAUApi.Models.Venda.EnumeradoresVenda.SimNao
 
         Public Property DataDeposito As Date?
 
-        Public Property Conciliado As UAUApi.Models.Venda.EnumeradoresVenda.SimNao
+        Public Property Conciliado As Global.UAUApi.Models.Venda.EnumeradoresVenda.SimNao
 
         Public Property DataConciliacao As Date?
 
@@ -145,28 +145,28 @@ Namespace UAUApi.Models.Shopping.Parcelas
         Public Property TaxaSegundoJuros As Double
 
         <Required()>
-        Public Property CobrarCorrecaoCusta As UAUApi.Models.Venda.EnumeradoresVenda.SimNao
+        Public Property CobrarCorrecaoCusta As Global.UAUApi.Models.Venda.EnumeradoresVenda.SimNao
 
         <Required()>
-        Public Property CobrarImpostoCusta As UAUApi.Models.Venda.EnumeradoresVenda.SimNao
+        Public Property CobrarImpostoCusta As Global.UAUApi.Models.Venda.EnumeradoresVenda.SimNao
 
         <Required()>
-        Public Property CobrarJurosAtrasoCusta As UAUApi.Models.Venda.EnumeradoresVenda.SimNao
+        Public Property CobrarJurosAtrasoCusta As Global.UAUApi.Models.Venda.EnumeradoresVenda.SimNao
 
         <Required()>
-        Public Property CobrarMultaCusta As UAUApi.Models.Venda.EnumeradoresVenda.SimNao
+        Public Property CobrarMultaCusta As Global.UAUApi.Models.Venda.EnumeradoresVenda.SimNao
 
         <Required()>
-        Public Property CobrarTaxaAdministracaoCusta As UAUApi.Models.Venda.EnumeradoresVenda.SimNao
+        Public Property CobrarTaxaAdministracaoCusta As Global.UAUApi.Models.Venda.EnumeradoresVenda.SimNao
 
         Public Property TipoDaCusta As Integer
 
         Public Property ObservacaoCusta As String
 
-        Public Property OrigemCusta As UAUApi.Models.Venda.EnumeradoresVenda.OrigemCusta
+        Public Property OrigemCusta As Global.UAUApi.Models.Venda.EnumeradoresVenda.OrigemCusta
 
         <Required()>
-        Public Property RepassarValorLocadorCusta As UAUApi.Models.Venda.EnumeradoresVenda.SimNao
+        Public Property RepassarValorLocadorCusta As Global.UAUApi.Models.Venda.EnumeradoresVenda.SimNao
 
         <Required()>
         Public Property DiasCarenciaMultaJurosAtraso As Integer
@@ -175,13 +175,13 @@ Namespace UAUApi.Models.Shopping.Parcelas
         Public Property DiasCarenciaCorrecaoAtraso As Integer
 
         <Required()>
-        Public Property CobrarJurosProRata As UAUApi.Models.Venda.EnumeradoresVenda.SimNao
+        Public Property CobrarJurosProRata As Global.UAUApi.Models.Venda.EnumeradoresVenda.SimNao
 
         <Required()>
-        Public Property TipoSeguro As UAUApi.Models.Venda.EnumeradoresVenda.TipoDeSeguro
+        Public Property TipoSeguro As Global.UAUApi.Models.Venda.EnumeradoresVenda.TipoDeSeguro
 
         <Required()>
-        Public Property CobrarJurosProRataPrimeiroMes As UAUApi.Models.Venda.EnumeradoresVenda.SimNao
+        Public Property CobrarJurosProRataPrimeiroMes As Global.UAUApi.Models.Venda.EnumeradoresVenda.SimNao
 
         Public Property ValorDescontoCondicional As Decimal
 

@@ -1,0 +1,47 @@
+using System;
+using System.Collections.Generic;
+using System.Linq;
+using Talledex.UAU.Helpers.Extensoes;
+
+namespace Talledex.UAU.ConfigInadimplencia.Helpers
+{
+    /// <summary>
+    /// Enum helpers that read the EnumValueAttribute of each member.
+    /// </summary>
+    public static class SistemaHelper
+    {
+        /// <summary>
+        /// The member whose code equals value, or the enum's zero member when none does.
+        /// </summary>
+        public static TEnum GetEnumByValue<TEnum>(string value)
+        {
+            foreach (TEnum item in Enum.GetValues(typeof(TEnum)).Cast<TEnum>())
+            {
+                var att = (item as Enum).GetAttribute<EnumValueAttribute>();
+                if (att != null && att.Valor == value)
+                {
+                    return item;
+                }
+            }
+
+            return default(TEnum);
+        }
+
+        /// <summary>
+        /// The label of the member whose code equals status, ignoring case, or an empty string.
+        /// </summary>
+        public static string GetDescricaoStatusString<TEnum>(string status) where TEnum : struct
+        {
+            foreach (TEnum item in Enum.GetValues(typeof(TEnum)).Cast<TEnum>())
+            {
+                var att = (item as Enum).GetAttribute<EnumValueAttribute>();
+                if (att != null && string.Equals(att.Valor, status, StringComparison.OrdinalIgnoreCase))
+                {
+                    return att.Descricao;
+                }
+            }
+
+            return string.Empty;
+        }
+    }
+}

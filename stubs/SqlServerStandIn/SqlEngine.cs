@@ -1,0 +1,376 @@
+// Stands in for Microsoft SQL Server's engine: one database (a SQLite file) and, per connection, a session that
+// runs T-SQL batches statement by statement (variables, SET NOCOUNT, transactions, EXEC) and answers in TDS tokens.
+using System;
+using System.Collections.Generic;
+using System.Linq;
+using System.Text.RegularExpressions;
+using Microsoft.Data.Sqlite;
+
+namespace SqlServerStandIn
+{
+    internal sealed class SqlEngine
+    {
+        private readonly string _connectionString;
+
+        public SqlEngine(string path)
+        {
+            _connectionString = new SqliteConnectionStringBuilder { DataSource = path, Pooling = false, DefaultTimeout = 60 }.ToString();
+            using (var s = Open()) s.Run("PRAGMA journal_mode=WAL");
+        }
+
+        public SqlSession Open() { return new SqlSession(_connectionString); }
+
+        /// <summary>Runs a T-SQL script (batches split by GO lines); a table that is already there is kept.</summary>
+        public void LoadSchema(string script)
+        {
+            using (var s = Open())
+            {
+                foreach (string batch in Regex.Split(script, @"^\s*GO\s*;?\s*$", RegexOptions.Multiline | RegexOptions.IgnoreCase))
+                {
+                    if (batch.Trim().Length == 0) continue;
+                    var vars = new Dictionary<string, object>(StringComparer.OrdinalIgnoreCase);
+                    if (!s.ExecuteBatch(batch, vars, new TokenWriter(), false) && s.LastError.IndexOf("already", StringComparison.OrdinalIgnoreCase) < 0)
+                        Console.Error.WriteLine("schema: " + s.LastError);
+                }
+            }
+        }
+    }
+
+    internal sealed class SqlServerError : Exception
+    {
+        public readonly int Number;
+        public SqlServerError(int number, string message) : base(message) { Number = number; }
+    }
+
+    internal sealed class SqlSession : IDisposable
+    {
+        private readonly SqliteConnection _db;
+        private bool _noCount, _browse, _formatOnly, _dayFirst;
+        private int _tranCount;
+        private long _descriptor;
+        private static long _nextDescriptor;
+        public string LastError;
+
+        public SqlSession(string connectionString)
+        {
+            _db = new SqliteConnection(connectionString);
+            _db.Open();
+            SqlValues.RegisterFunctions(_db);
+        }
+
+        public void Dispose() { _db.Dispose(); }
+
+        public void Run(string sql)
+        {
+            using (var cmd = _db.CreateCommand()) { cmd.CommandText = sql; cmd.ExecuteNonQuery(); }
+        }
+
+        /// <summary>A pooled connection taken up again: what the last user left open is undone.</summary>
+        public void Reset()
+        {
+            if (_tranCount > 0) { Run("ROLLBACK"); _tranCount = 0; }
+            _noCount = _browse = _formatOnly = _dayFirst = false;
+        }
+
+        public void Begin(TokenWriter output)
+        {
+            if (_tranCount++ > 0) return;
+            Run("BEGIN IMMEDIATE");
+            _descriptor = System.Threading.Interlocked.Increment(ref _nextDescriptor);
+            output.EnvChangeBytes(8, BitConverter.GetBytes(_descriptor), new byte[0]);
+        }
+
+        public void Commit(TokenWriter output)
+        {
+            if (_tranCount == 0) throw new SqlServerError(3902, "The COMMIT TRANSACTION request has no corresponding BEGIN TRANSACTION.");
+            if (--_tranCount > 0) return;
+            Run("COMMIT");
+            output.EnvChangeBytes(9, new byte[0], BitConverter.GetBytes(_descriptor));
+        }
+
+        public void Rollback(TokenWriter output)
+        {
+            if (_tranCount == 0) throw new SqlServerError(3903, "The ROLLBACK TRANSACTION request has no corresponding BEGIN TRANSACTION.");
+            _tranCount = 0;
+            Run("ROLLBACK");
+            output.EnvChangeBytes(10, new byte[0], BitConverter.GetBytes(_descriptor));
+        }
+
+        /// <summary>Runs a batch; the variables (and the parameters of sp_executesql) live in vars. False after an error.</summary>
+        public bool ExecuteBatch(string sql, Dictionary<string, object> vars, TokenWriter output, bool inProc)
+        {
+            byte done = inProc ? (byte)0xFF : (byte)0xFD;
+            try
+            {
+                var statements = SqlRewriter.Split(SqlRewriter.Tokenize(sql));
+                int next = 0;
+                while (next < statements.Count) Run(statements, ref next, vars, output, done, false);
+                if (!inProc) output.Done(0, 0, 0);
+                return true;
+            }
+            catch (Exception ex)
+            {
+                var e = Map(ex);
+                LastError = e.Message;
+                output.Error(e.Number, e.Message, e.Number == 2812 ? 16 : e.Number == 1205 ? 13 : 16);
+                output.Done(0x02, 0, 0, done);
+                return false;
+            }
+        }
+
+        /// <summary>Runs the statement at index i, or the IF ... [ELSE ...] or BEGIN ... END block that starts there; skip only steps over it.</summary>
+        private void Run(List<List<SqlToken>> statements, ref int i, Dictionary<string, object> vars, TokenWriter output, byte done, bool skip)
+        {
+            var s = statements[i++];
+            if (s[0].Is("IF"))
+            {
+                bool condition = false;
+                if (!skip)
+                {
+                    var test = SqlRewriter.Tokenize("CASE WHEN");
+                    test.AddRange(s.Skip(1));
+                    test.AddRange(SqlRewriter.Tokenize("THEN 1 ELSE 0 END"));
+                    condition = Convert.ToInt64(Evaluate(test, vars)) == 1;
+                }
+                if (i < statements.Count) Run(statements, ref i, vars, output, done, skip || !condition);
+                if (i < statements.Count && statements[i].Count == 1 && statements[i][0].Is("ELSE"))
+                {
+                    i++;
+                    if (i < statements.Count) Run(statements, ref i, vars, output, done, skip || condition);
+                }
+                return;
+            }
+            if (s[0].Is("BEGIN") && !(s.Count > 1 && (s[1].Is("TRAN") || s[1].Is("TRANSACTION"))))
+            {
+                while (i < statements.Count && !statements[i][0].Is("END")) Run(statements, ref i, vars, output, done, skip);
+                i++;
+                return;
+            }
+            if (!skip) Execute(s, vars, output, done);
+        }
+
+        private static SqlServerError Map(Exception ex)
+        {
+            var known = ex as SqlServerError;
+            if (known != null) return known;
+            string m = ex.Message;
+            Match x;
+            if ((x = Regex.Match(m, @"no such table: ([\w#$.]+)")).Success) return new SqlServerError(208, "Invalid object name '" + x.Groups[1].Value + "'.");
+            if ((x = Regex.Match(m, @"no such column: ([\w#$.]+)")).Success) return new SqlServerError(207, "Invalid column name '" + x.Groups[1].Value + "'.");
+            if ((x = Regex.Match(m, @"no such function: ([\w#$.]+)")).Success)
+                return new SqlServerError(4121, "Cannot find either column \"dbo\" or the user-defined function or aggregate \"dbo." + x.Groups[1].Value + "\", or the name is ambiguous.");
+            if ((x = Regex.Match(m, @"no such table-valued function: ([\w#$.]+)")).Success) return new SqlServerError(208, "Invalid object name 'dbo." + x.Groups[1].Value + "'.");
+            if ((x = Regex.Match(m, @"ambiguous column name: ([\w#$.]+)")).Success) return new SqlServerError(209, "Ambiguous column name '" + x.Groups[1].Value + "'.");
+            if ((x = Regex.Match(m, @"UNIQUE constraint failed: (\w+)\.")).Success)
+                return new SqlServerError(2627, "Violation of PRIMARY KEY constraint 'PK_" + x.Groups[1].Value + "'. Cannot insert duplicate key in object 'dbo." + x.Groups[1].Value + "'.");
+            if ((x = Regex.Match(m, @"NOT NULL constraint failed: (\w+)\.(\w+)")).Success)
+                return new SqlServerError(515, "Cannot insert the value NULL into column '" + x.Groups[2].Value + "', table 'dbo." + x.Groups[1].Value + "'; column does not allow nulls. INSERT fails.");
+            if (m.Contains("FOREIGN KEY constraint failed")) return new SqlServerError(547, "The statement conflicted with the FOREIGN KEY constraint.");
+            if ((x = Regex.Match(m, @"table (\S+) already exists")).Success) return new SqlServerError(2714, "There is already an object named '" + x.Groups[1].Value.Trim('"') + "' in the database.");
+            if ((x = Regex.Match(m, "near \"([^\"]*)\": syntax error")).Success) return new SqlServerError(102, "Incorrect syntax near '" + x.Groups[1].Value + "'.");
+            if (m.Contains("database is locked")) return new SqlServerError(1222, "Lock request time out period exceeded.");
+            return new SqlServerError(50000, m);
+        }
+
+        private object Evaluate(List<SqlToken> expression, Dictionary<string, object> vars)
+        {
+            var select = new List<SqlToken> { new SqlToken(TokenKind.Word, "SELECT") };
+            select.AddRange(expression);
+            using (var cmd = Command(select, vars))
+                return cmd.ExecuteScalar() ?? DBNull.Value;
+        }
+
+        private SqliteCommand Command(List<SqlToken> statement, Dictionary<string, object> vars)
+        {
+            var cmd = _db.CreateCommand();
+            cmd.CommandText = SqlRewriter.Rewrite(statement, name => { object v; return vars.TryGetValue(name, out v) ? v : null; }, _dayFirst);
+            foreach (var name in statement.Where(t => t.Kind == TokenKind.Variable).Select(t => t.Text).Distinct(StringComparer.OrdinalIgnoreCase))
+            {
+                object v;
+                if (!vars.TryGetValue(name, out v)) { cmd.Dispose(); throw new SqlServerError(137, "Must declare the scalar variable \"" + name + "\"."); }
+                foreach (var variant in new[] { name }.Concat(statement.Where(t => t.Kind == TokenKind.Variable && t.Text != name && t.Text.Equals(name, StringComparison.OrdinalIgnoreCase)).Select(t => t.Text)).Distinct())
+                    if (!cmd.Parameters.Contains(variant)) cmd.Parameters.AddWithValue(variant, SqlValues.ToSqlite(v));
+            }
+            return cmd;
+        }
+
+        private void Execute(List<SqlToken> s, Dictionary<string, object> vars, TokenWriter output, byte done)
+        {
+            s = s.Select(t => t.Kind == TokenKind.SystemVariable && t.Text.Equals("@@TRANCOUNT", StringComparison.OrdinalIgnoreCase)
+                ? new SqlToken(TokenKind.Number, _tranCount.ToString()) : t).ToList();
+            var first = s[0];
+            if (first.Is("SET"))
+            {
+                if (s.Count > 2 && s[1].Kind == TokenKind.Variable && s[2].IsSymbol("="))
+                {
+                    if (!vars.ContainsKey(s[1].Text)) throw new SqlServerError(137, "Must declare the scalar variable \"" + s[1].Text + "\".");
+                    vars[s[1].Text] = Evaluate(s.GetRange(3, s.Count - 3), vars);
+                }
+                else if (s.Count > 2 && s[1].Is("NOCOUNT")) _noCount = s[2].Is("ON");
+                else if (s.Count > 2 && s[1].Is("NO_BROWSETABLE")) _browse = s[2].Is("ON");
+                else if (s.Count > 2 && s[1].Is("FMTONLY")) _formatOnly = s[2].Is("ON");
+                else if (s.Count > 2 && s[1].Is("DATEFORMAT")) _dayFirst = s[2].Text.StartsWith("d", StringComparison.OrdinalIgnoreCase);
+                return; // SET DATEFORMAT, ANSI_*, LANGUAGE, TRANSACTION ISOLATION LEVEL, XACT_ABORT, ...: nothing to do here.
+            }
+            if (first.Is("DECLARE"))
+            {
+                foreach (var item in Items(s, 1, s.Count))
+                {
+                    if (item.Count == 0 || item[0].Kind != TokenKind.Variable) continue;
+                    int eq = item.FindIndex(t => t.IsSymbol("="));
+                    vars[item[0].Text] = eq < 0 ? DBNull.Value : Evaluate(item.GetRange(eq + 1, item.Count - eq - 1), vars);
+                }
+                return;
+            }
+            if (first.Is("BEGIN") && s.Count > 1 && (s[1].Is("TRAN") || s[1].Is("TRANSACTION"))) { Begin(output); return; }
+            if (first.Is("COMMIT")) { Commit(output); return; }
+            if (first.Is("ROLLBACK")) { Rollback(output); return; }
+            if (first.Is("BEGIN") || first.Is("END") || first.Is("PRINT") || first.Is("USE") || first.Is("SAVE")) return;
+            if (first.Is("EXEC") || first.Is("EXECUTE"))
+            {
+                int at = s.Count > 3 && s[1].Kind == TokenKind.Variable && s[2].IsSymbol("=") ? 3 : 1;
+                string name = string.Join("", s.Skip(at).TakeWhile(t => t.Kind == TokenKind.Word || t.Kind == TokenKind.Name || t.IsSymbol(".")).Select(t => t.Text));
+                string proc = name.Substring(name.LastIndexOf('.') + 1);
+                if (proc.Equals("sp_setapprole", StringComparison.OrdinalIgnoreCase) || proc.Equals("sp_unsetapprole", StringComparison.OrdinalIgnoreCase)) return;
+                throw new SqlServerError(2812, "Could not find stored procedure '" + name + "'.");
+            }
+
+            // SELECT @a = x, @b = y FROM ...: the last row's values go to the variables.
+            var assigned = new List<string>();
+            if (first.Is("SELECT"))
+            {
+                s = new List<SqlToken>(s);
+                int depth = 0;
+                for (int i = 1; i + 1 < s.Count; i++)
+                {
+                    if (s[i].IsSymbol("(")) depth++;
+                    else if (s[i].IsSymbol(")")) depth--;
+                    else if (depth == 0 && s[i].Is("FROM")) break;
+                    else if (depth == 0 && s[i].Kind == TokenKind.Variable && s[i + 1].IsSymbol("=")
+                             && (s[i - 1].Is("SELECT") || s[i - 1].IsSymbol(",") || s[i - 1].Is("DISTINCT") || (i > 2 && s[i - 2].Is("TOP"))))
+                    {
+                        assigned.Add(s[i].Text);
+                        s.RemoveRange(i, 2);
+                        i--;
+                    }
+                }
+            }
+
+            // SCOPE_IDENTITY() and @@IDENTITY answer numeric(38,0) on SQL Server.
+            var identityColumns = new HashSet<int>();
+            if (first.Is("SELECT"))
+            {
+                int depth = 0, item = 0;
+                for (int i = 1; i < s.Count; i++)
+                {
+                    if (s[i].IsSymbol("(")) depth++;
+                    else if (s[i].IsSymbol(")")) depth--;
+                    else if (depth == 0 && s[i].Is("FROM")) break;
+                    else if (depth == 0 && s[i].IsSymbol(",")) item++;
+                    else if (depth == 0 && (s[i - 1].Is("SELECT") || s[i - 1].IsSymbol(","))
+                             && (s[i].Is("SCOPE_IDENTITY") || s[i].Text.Equals("@@IDENTITY", StringComparison.OrdinalIgnoreCase))) identityColumns.Add(item);
+                }
+            }
+
+            using (var cmd = Command(s, vars))
+            using (var reader = cmd.ExecuteReader())
+            {
+                if (reader.FieldCount > 0)
+                {
+                    var rows = new List<object[]>();
+                    var declared = new string[reader.FieldCount];
+                    while (reader.Read())
+                    {
+                        var row = new object[reader.FieldCount];
+                        reader.GetValues(row);
+                        if (rows.Count == 0) for (int i = 0; i < row.Length; i++) declared[i] = reader.GetDataTypeName(i);
+                        rows.Add(row);
+                    }
+                    if (assigned.Count > 0)
+                    {
+                        foreach (var row in rows.Skip(Math.Max(0, rows.Count - 1)))
+                            for (int i = 0; i < assigned.Count && i < row.Length; i++) vars[assigned[i]] = row[i];
+                        output.Done(0x01 | (_noCount ? 0 : 0x10), 0xC1, rows.Count, done);
+                        return;
+                    }
+                    var columns = new List<Column>();
+                    for (int i = 0; i < reader.FieldCount; i++)
+                    {
+                        int index = i;
+                        string decl = rows.Count == 0 ? SafeDeclared(reader, i) : declared[i];
+                        if (identityColumns.Contains(i)) decl = "NUMERIC(38,0)";
+                        else if (decl == "DECIMAL" || decl == "NUMERIC") decl = FullDeclared(reader, i) ?? decl;
+                        else if (decl == "TEXT" && SqlValues.LooksLikeDates(rows.Select(r => r[index])) && FullDeclared(reader, i) == null) decl = null;
+                        columns.Add(SqlValues.ColumnFor(reader.GetName(i), decl, rows.Select(r => r[index])));
+                    }
+                    if (_browse) AddBrowseInfo(reader, columns);
+                    output.ColMetadata(columns);
+                    if (_browse) output.BrowseInfo(columns);
+                    if (_formatOnly) rows.Clear();
+                    foreach (var row in rows) output.Row(columns, row);
+                    output.Done(0x01 | (_noCount ? 0 : 0x10), 0xC1, rows.Count, done);
+                }
+                else
+                {
+                    int command = first.Is("INSERT") ? 0xC3 : first.Is("DELETE") ? 0xC4 : first.Is("UPDATE") ? 0xC5 : 0;
+                    bool counts = command != 0 && !_noCount;
+                    output.Done(0x01 | (counts ? 0x10 : 0), command, counts ? Math.Max(0, reader.RecordsAffected) : 0, done);
+                }
+            }
+        }
+
+        private static void AddBrowseInfo(SqliteDataReader reader, List<Column> columns)
+        {
+            var schema = reader.GetSchemaTable();
+            for (int i = 0; i < columns.Count; i++)
+            {
+                var row = schema.Rows[i];
+                columns[i].BaseTable = row["BaseTableName"] as string;
+                columns[i].BaseColumn = row["BaseColumnName"] as string;
+                if (string.IsNullOrEmpty(columns[i].BaseTable) || string.IsNullOrEmpty(columns[i].BaseColumn)) { columns[i].BaseTable = null; continue; }
+                columns[i].Key = row["IsKey"] is bool && (bool)row["IsKey"];
+                columns[i].Identity = row["IsAutoIncrement"] is bool && (bool)row["IsAutoIncrement"];
+            }
+        }
+
+        /// <summary>The declared type with its (precision, scale), which the reader's type name leaves out.</summary>
+        private string FullDeclared(SqliteDataReader reader, int i)
+        {
+            try
+            {
+                var row = reader.GetSchemaTable().Rows[i];
+                string table = row["BaseTableName"] as string, column = row["BaseColumnName"] as string;
+                if (string.IsNullOrEmpty(table) || string.IsNullOrEmpty(column)) return null;
+                using (var cmd = _db.CreateCommand())
+                {
+                    cmd.CommandText = "SELECT type FROM pragma_table_info(@t) WHERE name = @c COLLATE NOCASE";
+                    cmd.Parameters.AddWithValue("@t", table);
+                    cmd.Parameters.AddWithValue("@c", column);
+                    return cmd.ExecuteScalar() as string;
+                }
+            }
+            catch (Exception) { return null; }
+        }
+
+        private static string SafeDeclared(SqliteDataReader reader, int i)
+        {
+            try { return reader.GetDataTypeName(i); } catch { return null; }
+        }
+
+        private static List<List<SqlToken>> Items(List<SqlToken> s, int from, int to)
+        {
+            var items = new List<List<SqlToken>>();
+            var cur = new List<SqlToken>();
+            int depth = 0;
+            for (int i = from; i < to; i++)
+            {
+                if (s[i].IsSymbol("(")) depth++;
+                if (s[i].IsSymbol(")")) depth--;
+                if (depth == 0 && s[i].IsSymbol(",")) { items.Add(cur); cur = new List<SqlToken>(); continue; }
+                cur.Add(s[i]);
+            }
+            items.Add(cur);
+            return items;
+        }
+    }
+}

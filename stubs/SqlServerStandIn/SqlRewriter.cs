@@ -1,0 +1,560 @@
+// Stands in for Microsoft SQL Server's T-SQL parser, as far as the statements the product sends need:
+// it splits a batch into statements and rewrites each into SQLite's dialect (bracketed names, N'' strings,
+// TOP, ISNULL, GETDATE, CONVERT/CAST, + joining text, table hints, SCOPE_IDENTITY/@@IDENTITY, CREATE TABLE types).
+using System;
+using System.Collections.Generic;
+using System.Linq;
+using System.Text;
+
+namespace SqlServerStandIn
+{
+    internal enum TokenKind { Word, Name, String, Number, Variable, SystemVariable, Symbol }
+
+    internal sealed class SqlToken
+    {
+        public TokenKind Kind;
+        public string Text;
+        public SqlToken(TokenKind kind, string text) { Kind = kind; Text = text; }
+        public bool Is(string word) { return Kind == TokenKind.Word && string.Equals(Text, word, StringComparison.OrdinalIgnoreCase); }
+        public bool IsSymbol(string s) { return Kind == TokenKind.Symbol && Text == s; }
+        public override string ToString() { return Text; }
+    }
+
+    internal static class SqlRewriter
+    {
+        private static readonly HashSet<string> Hints = new HashSet<string>(StringComparer.OrdinalIgnoreCase)
+        {
+            "NOLOCK", "ROWLOCK", "UPDLOCK", "HOLDLOCK", "READPAST", "TABLOCK", "TABLOCKX", "PAGLOCK", "NOWAIT",
+            "READUNCOMMITTED", "READCOMMITTED", "REPEATABLEREAD", "SERIALIZABLE", "XLOCK", "NOEXPAND", "FORCESEEK"
+        };
+
+        private static readonly HashSet<string> StatementStarts = new HashSet<string>(StringComparer.OrdinalIgnoreCase)
+        {
+            "SELECT", "INSERT", "UPDATE", "DELETE", "DECLARE", "SET", "BEGIN", "COMMIT", "ROLLBACK", "CREATE",
+            "DROP", "ALTER", "EXEC", "EXECUTE", "PRINT", "END", "USE", "TRUNCATE", "SAVE", "IF", "ELSE"
+        };
+
+        private static readonly Dictionary<string, string> Functions = new Dictionary<string, string>(StringComparer.OrdinalIgnoreCase)
+        {
+            { "ISNULL", "IFNULL" }, { "SUBSTRING", "SUBSTR" }, { "LEFT", "TSQL_LEFT" }, { "RIGHT", "TSQL_RIGHT" },
+            { "LEN", "TSQL_LEN" }, { "SCOPE_IDENTITY", "last_insert_rowid" }, { "GETDATE", "GETDATE" },
+            { "SYSDATETIME", "GETDATE" }, { "GETUTCDATE", "GETUTCDATE" }
+        };
+
+        public static List<SqlToken> Tokenize(string sql)
+        {
+            var tokens = new List<SqlToken>();
+            int i = 0, n = sql.Length;
+            while (i < n)
+            {
+                char c = sql[i];
+                if (char.IsWhiteSpace(c)) { i++; continue; }
+                if (c == '-' && i + 1 < n && sql[i + 1] == '-') { while (i < n && sql[i] != '\n') i++; continue; }
+                if (c == '/' && i + 1 < n && sql[i + 1] == '*')
+                {
+                    int end = sql.IndexOf("*/", i + 2, StringComparison.Ordinal);
+                    i = end < 0 ? n : end + 2;
+                    continue;
+                }
+                if ((c == 'N' || c == 'n') && i + 1 < n && sql[i + 1] == '\'') { i++; c = '\''; }
+                if (c == '\'')
+                {
+                    var sb = new StringBuilder();
+                    i++;
+                    while (i < n)
+                    {
+                        if (sql[i] == '\'') { if (i + 1 < n && sql[i + 1] == '\'') { sb.Append('\''); i += 2; continue; } i++; break; }
+                        sb.Append(sql[i++]);
+                    }
+                    tokens.Add(new SqlToken(TokenKind.String, sb.ToString()));
+                    continue;
+                }
+                if (c == '[' || c == '"')
+                {
+                    char close = c == '[' ? ']' : '"';
+                    int end = sql.IndexOf(close, i + 1);
+                    if (end < 0) end = n;
+                    tokens.Add(new SqlToken(TokenKind.Name, sql.Substring(i + 1, Math.Max(0, end - i - 1))));
+                    i = end + 1;
+                    continue;
+                }
+                if (c == '@' || char.IsLetter(c) || c == '_' || c == '#')
+                {
+                    int start = i;
+                    i++;
+                    while (i < n && (char.IsLetterOrDigit(sql[i]) || sql[i] == '_' || sql[i] == '@' || sql[i] == '#' || sql[i] == '$')) i++;
+                    string text = sql.Substring(start, i - start);
+                    var kind = text.StartsWith("@@") ? TokenKind.SystemVariable : text.StartsWith("@") ? TokenKind.Variable : TokenKind.Word;
+                    tokens.Add(new SqlToken(kind, text));
+                    continue;
+                }
+                if (char.IsDigit(c) || (c == '.' && i + 1 < n && char.IsDigit(sql[i + 1])))
+                {
+                    int start = i;
+                    while (i < n && (char.IsDigit(sql[i]) || sql[i] == '.')) i++;
+                    if (i < n && (sql[i] == 'e' || sql[i] == 'E')) { i++; if (i < n && (sql[i] == '+' || sql[i] == '-')) i++; while (i < n && char.IsDigit(sql[i])) i++; }
+                    tokens.Add(new SqlToken(TokenKind.Number, sql.Substring(start, i - start)));
+                    continue;
+                }
+                string two = i + 1 < n ? sql.Substring(i, 2) : null;
+                if (two == "<>" || two == "!=" || two == "<=" || two == ">=" || two == "||" || two == "+=" || two == "-=")
+                {
+                    tokens.Add(new SqlToken(TokenKind.Symbol, two)); i += 2; continue;
+                }
+                tokens.Add(new SqlToken(TokenKind.Symbol, c.ToString()));
+                i++;
+            }
+            return tokens;
+        }
+
+        /// <summary>Splits a batch into statements: at ';' and at a statement keyword at the top level.</summary>
+        public static List<List<SqlToken>> Split(List<SqlToken> tokens)
+        {
+            var result = new List<List<SqlToken>>();
+            var current = new List<SqlToken>();
+            int depth = 0;
+            bool selectSeen = false, setSeen = false;
+            int cases = 0;
+            for (int i = 0; i < tokens.Count; i++)
+            {
+                var t = tokens[i];
+                if (t.IsSymbol("(")) depth++;
+                if (t.IsSymbol(")")) depth--;
+                if (depth == 0 && t.Is("CASE")) cases++;
+                if (depth == 0 && cases > 0 && (t.Is("END") || t.Is("ELSE")))
+                {
+                    // END and ELSE of a CASE expression, not of a block.
+                    if (t.Is("END")) cases--;
+                    current.Add(t);
+                    continue;
+                }
+                if (depth == 0 && t.IsSymbol(";"))
+                {
+                    if (current.Count > 0) result.Add(current);
+                    current = new List<SqlToken>(); selectSeen = setSeen = false; cases = 0;
+                    continue;
+                }
+                if (depth == 0 && t.Kind == TokenKind.Word && StatementStarts.Contains(t.Text) && current.Count > 0 && !Continues(current, t, selectSeen, setSeen))
+                {
+                    result.Add(current);
+                    current = new List<SqlToken>(); selectSeen = setSeen = false;
+                }
+                if (depth == 0 && t.Is("SELECT")) selectSeen = true;
+                if (depth == 0 && t.Is("SET")) setSeen = true;
+                current.Add(t);
+            }
+            if (current.Count > 0) result.Add(current);
+            return result;
+        }
+
+        private static bool Continues(List<SqlToken> current, SqlToken t, bool selectSeen, bool setSeen)
+        {
+            var first = current[0];
+            var previous = current[current.Count - 1];
+            if (first.Is("BEGIN") || first.Is("COMMIT") || first.Is("ROLLBACK") || first.Is("SAVE"))
+                return current.Count == 1 && (t.Is("TRAN") || t.Is("TRANSACTION") || t.Is("WORK"));
+            if (t.Is("SELECT"))
+            {
+                if (previous.Is("UNION") || previous.Is("ALL") || previous.Is("EXCEPT") || previous.Is("INTERSECT")) return true;
+                if (first.Is("INSERT") && !selectSeen && !current.Any(x => x.Is("VALUES"))) return true;
+                if (first.Is("CREATE") || first.Is("ALTER")) return true;
+                return false;
+            }
+            if (t.Is("SET")) return first.Is("UPDATE") && !setSeen;
+            if (t.Is("IF")) return previous.Is("TABLE") || previous.Is("VIEW") || previous.Is("INDEX");
+            if (t.Is("DELETE") || t.Is("UPDATE") || t.Is("INSERT")) return first.Is("CREATE") && !current.Any(x => x.Is("TABLE"));
+            return false;
+        }
+
+        /// <summary>Rewrites one T-SQL statement into SQLite's dialect.</summary>
+        public static string Rewrite(List<SqlToken> input, Func<string, object> variable, bool dayFirst)
+        {
+            var tokens = Normalize(input);
+            for (int i = 0; i < tokens.Count; i++)
+            {
+                // A date written as text ('12/31/2024', after SET DATEFORMAT dmy '31/12/2024') is kept as this stand-in stores dates.
+                var m = tokens[i].Kind == TokenKind.String ? System.Text.RegularExpressions.Regex.Match(tokens[i].Text, @"^(\d{1,2})/(\d{1,2})/(\d{4})(?: (\d{1,2}):(\d\d)(?::(\d\d))?)?$") : null;
+                if (m == null || !m.Success) continue;
+                int a = int.Parse(m.Groups[1].Value), b = int.Parse(m.Groups[2].Value), y = int.Parse(m.Groups[3].Value);
+                int month = dayFirst ? b : a, day = dayFirst ? a : b;
+                if (month < 1 || month > 12 || day < 1 || day > DateTime.DaysInMonth(y, month)) continue;
+                var t = new DateTime(y, month, day);
+                if (m.Groups[4].Success) t = t.AddHours(int.Parse(m.Groups[4].Value)).AddMinutes(int.Parse(m.Groups[5].Value)).AddSeconds(m.Groups[6].Success ? int.Parse(m.Groups[6].Value) : 0);
+                tokens[i] = new SqlToken(TokenKind.String, SqlValues.FormatDate(t));
+            }
+            if (tokens.Count > 2 && tokens[0].Is("CREATE") && tokens[1].Is("TABLE")) tokens = CreateTable(tokens);
+            if (tokens.Count > 3 && tokens[0].Is("CREATE") && tokens[1].Is("TABLE") && tokens[2].Text.StartsWith("#"))
+                tokens.Insert(1, new SqlToken(TokenKind.Word, "TEMP"));
+            for (int i = 0; i < tokens.Count; i++)
+                if (tokens[i].Kind == TokenKind.Word && tokens[i].Text.StartsWith("#")) tokens[i] = new SqlToken(TokenKind.Name, tokens[i].Text);
+            tokens = Top(tokens);
+            tokens = Output(tokens);
+            tokens = OffsetFetch(tokens);
+            MarkConcatenation(tokens, variable);
+            var sb = new StringBuilder();
+            SqlToken prev = null;
+            foreach (var t in tokens)
+            {
+                bool glue = prev != null && (prev.IsSymbol(".") || t.IsSymbol(".") || t.IsSymbol(",") || t.IsSymbol(")") || prev.IsSymbol("(") || (t.IsSymbol("(") && prev.Kind == TokenKind.Word));
+                if (sb.Length > 0 && !glue) sb.Append(' ');
+                switch (t.Kind)
+                {
+                    case TokenKind.String: sb.Append('\'').Append(t.Text.Replace("'", "''")).Append('\''); break;
+                    case TokenKind.Name: sb.Append('"').Append(t.Text.Replace("\"", "\"\"")).Append('"'); break;
+                    default: sb.Append(t.Text); break;
+                }
+                prev = t;
+            }
+            return sb.ToString();
+        }
+
+        private static int Close(List<SqlToken> tokens, int open)
+        {
+            int depth = 0;
+            for (int i = open; i < tokens.Count; i++)
+            {
+                if (tokens[i].IsSymbol("(")) depth++;
+                else if (tokens[i].IsSymbol(")") && --depth == 0) return i;
+            }
+            return tokens.Count - 1;
+        }
+
+        private static List<SqlToken> Normalize(List<SqlToken> t)
+        {
+            var r = new List<SqlToken>();
+            for (int i = 0; i < t.Count; i++)
+            {
+                var k = t[i];
+                bool call = i + 1 < t.Count && t[i + 1].IsSymbol("(");
+                // Table hints: WITH (NOLOCK, ...) and a bare (NOLOCK).
+                if ((k.Is("WITH") && call && i + 2 < t.Count && t[i + 2].Kind == TokenKind.Word && Hints.Contains(t[i + 2].Text))
+                    || (k.IsSymbol("(") && i + 1 < t.Count && t[i + 1].Kind == TokenKind.Word && Hints.Contains(t[i + 1].Text) && r.Count > 0 && (r[r.Count - 1].Kind == TokenKind.Name || r[r.Count - 1].Kind == TokenKind.Word)))
+                {
+                    i = Close(t, k.IsSymbol("(") ? i : i + 1);
+                    continue;
+                }
+                // Schema names: dbo.Table, Base.dbo.Table, Base..Table.
+                if ((k.Kind == TokenKind.Word || k.Kind == TokenKind.Name) && i + 2 < t.Count && t[i + 1].IsSymbol("."))
+                {
+                    if (k.Text.Equals("dbo", StringComparison.OrdinalIgnoreCase)) { i++; continue; }
+                    if (t[i + 2].IsSymbol(".") || (i + 4 < t.Count && t[i + 3].IsSymbol(".") && t[i + 2].Text.Equals("dbo", StringComparison.OrdinalIgnoreCase)))
+                    {
+                        i += t[i + 2].IsSymbol(".") ? 2 : 3;
+                        continue;
+                    }
+                }
+                if (k.Kind == TokenKind.SystemVariable)
+                {
+                    string v = k.Text.ToUpperInvariant();
+                    if (v == "@@IDENTITY") { r.Add(new SqlToken(TokenKind.Word, "last_insert_rowid")); r.Add(Sym("(")); r.Add(Sym(")")); }
+                    else if (v == "@@ROWCOUNT") { r.Add(new SqlToken(TokenKind.Word, "changes")); r.Add(Sym("(")); r.Add(Sym(")")); }
+                    else if (v == "@@ERROR") r.Add(new SqlToken(TokenKind.Number, "0"));
+                    else if (v == "@@SPID") r.Add(new SqlToken(TokenKind.Number, "51"));
+                    else if (v == "@@VERSION") r.Add(new SqlToken(TokenKind.String, "Microsoft SQL Server 2017 (stand-in on SQLite)"));
+                    else r.Add(k);
+                    continue;
+                }
+                if (k.Kind == TokenKind.Word && call)
+                {
+                    string mapped;
+                    if (Functions.TryGetValue(k.Text, out mapped)) { r.Add(new SqlToken(TokenKind.Word, mapped)); continue; }
+                    if (k.Is("CONVERT") || k.Is("TRY_CONVERT") || k.Is("CAST") || k.Is("TRY_CAST"))
+                    {
+                        int close = Close(t, i + 1);
+                        var args = Arguments(t, i + 2, close);
+                        List<SqlToken> type, value, style = null;
+                        if (k.Is("CAST") || k.Is("TRY_CAST"))
+                        {
+                            int asAt = LastTopLevel(t, i + 2, close, "AS");
+                            value = t.GetRange(i + 2, asAt - i - 2);
+                            type = t.GetRange(asAt + 1, close - asAt - 1);
+                        }
+                        else
+                        {
+                            type = args[0];
+                            value = args.Count > 1 ? args[1] : new List<SqlToken>();
+                            if (args.Count > 2) style = args[2];
+                        }
+                        r.Add(new SqlToken(TokenKind.Word, "TSQL_CONVERT")); r.Add(Sym("("));
+                        r.Add(new SqlToken(TokenKind.String, string.Join("", type.Select(x => x.Text)).ToUpperInvariant())); r.Add(Sym(","));
+                        r.AddRange(Normalize(value)); r.Add(Sym(","));
+                        if (style != null) r.AddRange(Normalize(style)); else r.Add(new SqlToken(TokenKind.Word, "NULL"));
+                        r.Add(Sym(")"));
+                        i = close;
+                        continue;
+                    }
+                    if (k.Is("DATEADD") || k.Is("DATEDIFF") || k.Is("DATEPART") || k.Is("DATENAME"))
+                    {
+                        r.Add(new SqlToken(TokenKind.Word, "TSQL_" + k.Text.ToUpperInvariant())); r.Add(Sym("("));
+                        r.Add(new SqlToken(TokenKind.String, t[i + 2].Text.ToUpperInvariant()));
+                        i += 2;
+                        continue;
+                    }
+                }
+                if (k.Is("GETDATE") || k.Is("CURRENT_TIMESTAMP")) { r.Add(new SqlToken(TokenKind.Word, "GETDATE")); r.Add(Sym("(")); r.Add(Sym(")")); continue; }
+                if (k.Is("COLLATE") && i + 1 < t.Count) { r.Add(k); r.Add(new SqlToken(TokenKind.Word, "NOCASE")); i++; continue; }
+                if (k.IsSymbol("(") && i + 2 < t.Count && t[i + 1].Is("MAX") && t[i + 2].IsSymbol(")")) { i += 2; continue; }
+                r.Add(k);
+            }
+            return r;
+        }
+
+        private static SqlToken Sym(string s) { return new SqlToken(TokenKind.Symbol, s); }
+
+        private static List<List<SqlToken>> Arguments(List<SqlToken> t, int from, int to)
+        {
+            var args = new List<List<SqlToken>>();
+            var cur = new List<SqlToken>();
+            int depth = 0;
+            for (int i = from; i < to; i++)
+            {
+                if (t[i].IsSymbol("(")) depth++;
+                if (t[i].IsSymbol(")")) depth--;
+                if (depth == 0 && t[i].IsSymbol(",")) { args.Add(cur); cur = new List<SqlToken>(); continue; }
+                cur.Add(t[i]);
+            }
+            args.Add(cur);
+            return args;
+        }
+
+        private static int LastTopLevel(List<SqlToken> t, int from, int to, string word)
+        {
+            int depth = 0, found = to;
+            for (int i = from; i < to; i++)
+            {
+                if (t[i].IsSymbol("(")) depth++;
+                if (t[i].IsSymbol(")")) depth--;
+                if (depth == 0 && t[i].Is(word)) found = i;
+            }
+            return found;
+        }
+
+        /// <summary>SELECT [DISTINCT] TOP n / TOP (n) ... becomes ... LIMIT n at the end of its query.</summary>
+        private static List<SqlToken> Top(List<SqlToken> t)
+        {
+            for (int i = 0; i < t.Count; i++)
+            {
+                if (!t[i].Is("TOP")) continue;
+                int start = i;
+                List<SqlToken> count;
+                int after;
+                if (i + 1 < t.Count && t[i + 1].IsSymbol("("))
+                {
+                    int close = Close(t, i + 1);
+                    count = t.GetRange(i + 2, close - i - 2);
+                    after = close + 1;
+                }
+                else { count = new List<SqlToken> { t[i + 1] }; after = i + 2; }
+                if (after < t.Count && t[after].Is("PERCENT")) after++;
+                // End of this query: the ')' that closes the group TOP stands in, or the end of the statement.
+                int depth = 0, end = t.Count;
+                for (int j = after; j < t.Count; j++)
+                {
+                    if (t[j].IsSymbol("(")) depth++;
+                    else if (t[j].IsSymbol(")")) { if (depth == 0) { end = j; break; } depth--; }
+                }
+                var tail = new List<SqlToken> { new SqlToken(TokenKind.Word, "LIMIT") };
+                tail.AddRange(count);
+                var r = new List<SqlToken>();
+                r.AddRange(t.GetRange(0, start));
+                r.AddRange(t.GetRange(after, end - after));
+                r.AddRange(tail);
+                r.AddRange(t.GetRange(end, t.Count - end));
+                t = r;
+            }
+            return t;
+        }
+
+        /// <summary>INSERT/UPDATE/DELETE ... OUTPUT INSERTED.x ... becomes ... RETURNING x.</summary>
+        private static List<SqlToken> Output(List<SqlToken> t)
+        {
+            if (t.Count == 0 || !(t[0].Is("INSERT") || t[0].Is("UPDATE") || t[0].Is("DELETE"))) return t;
+            int depth = 0, at = -1;
+            for (int i = 0; i < t.Count && at < 0; i++)
+            {
+                if (t[i].IsSymbol("(")) depth++;
+                else if (t[i].IsSymbol(")")) depth--;
+                else if (depth == 0 && t[i].Is("OUTPUT")) at = i;
+            }
+            if (at < 0) return t;
+            int end = at + 1;
+            depth = 0;
+            for (; end < t.Count; end++)
+            {
+                if (t[end].IsSymbol("(")) depth++;
+                else if (t[end].IsSymbol(")")) depth--;
+                else if (depth == 0 && (t[end].Is("VALUES") || t[end].Is("SELECT") || t[end].Is("DEFAULT") || t[end].Is("FROM") || t[end].Is("WHERE"))) break;
+            }
+            var list = new List<SqlToken>();
+            for (int i = at + 1; i < end; i++)
+            {
+                if ((t[i].Is("INSERTED") || t[i].Is("DELETED")) && i + 1 < end && t[i + 1].IsSymbol(".")) { i++; continue; }
+                list.Add(t[i]);
+            }
+            var r = t.GetRange(0, at);
+            r.AddRange(t.GetRange(end, t.Count - end));
+            r.Add(new SqlToken(TokenKind.Word, "RETURNING"));
+            r.AddRange(list);
+            return r;
+        }
+
+        /// <summary>OFFSET n ROWS FETCH NEXT m ROWS ONLY becomes LIMIT m OFFSET n.</summary>
+        private static List<SqlToken> OffsetFetch(List<SqlToken> t)
+        {
+            for (int i = 0; i + 2 < t.Count; i++)
+            {
+                if (!t[i].Is("OFFSET")) continue;
+                int rows = t.FindIndex(i + 1, x => x.Is("ROWS") || x.Is("ROW"));
+                if (rows < 0) continue;
+                var offset = t.GetRange(i + 1, rows - i - 1);
+                var limit = new List<SqlToken> { new SqlToken(TokenKind.Number, "-1") };
+                int end = rows + 1;
+                if (end < t.Count && t[end].Is("FETCH"))
+                {
+                    int rows2 = t.FindIndex(end + 2, x => x.Is("ROWS") || x.Is("ROW"));
+                    if (rows2 < 0) continue;
+                    limit = t.GetRange(end + 2, rows2 - end - 2);
+                    end = rows2 + 1;
+                    if (end < t.Count && t[end].Is("ONLY")) end++;
+                }
+                var r = t.GetRange(0, i);
+                r.Add(new SqlToken(TokenKind.Word, "LIMIT"));
+                r.AddRange(limit);
+                r.Add(new SqlToken(TokenKind.Word, "OFFSET"));
+                r.AddRange(offset);
+                r.AddRange(t.GetRange(end, t.Count - end));
+                t = r;
+            }
+            return t;
+        }
+
+        /// <summary>'+' joins text where one of the operands of its chain is text: a string, a text variable or a conversion to text.</summary>
+        private static void MarkConcatenation(List<SqlToken> t, Func<string, object> variable)
+        {
+            for (int i = 0; i < t.Count; i++)
+            {
+                if (!t[i].IsSymbol("+")) continue;
+                int depth = 0, from = i, to = i;
+                // The chain: back and forth to a ',' or a keyword at this depth.
+                for (int j = i - 1; j >= 0; j--)
+                {
+                    if (t[j].IsSymbol(")")) depth++;
+                    else if (t[j].IsSymbol("(")) { if (depth == 0) break; depth--; }
+                    else if (depth == 0 && (t[j].IsSymbol(",") || t[j].IsSymbol("=") || t[j].IsSymbol("<") || t[j].IsSymbol(">") || (t[j].Kind == TokenKind.Word && IsClauseWord(t[j])))) break;
+                    from = j;
+                }
+                depth = 0;
+                for (int j = i + 1; j < t.Count; j++)
+                {
+                    if (t[j].IsSymbol("(")) depth++;
+                    else if (t[j].IsSymbol(")")) { if (depth == 0) break; depth--; }
+                    else if (depth == 0 && (t[j].IsSymbol(",") || t[j].IsSymbol("=") || t[j].IsSymbol("<") || t[j].IsSymbol(">") || (t[j].Kind == TokenKind.Word && IsClauseWord(t[j])))) break;
+                    to = j;
+                }
+                bool text = false;
+                depth = 0;
+                for (int j = from; j <= to && !text; j++)
+                {
+                    if (t[j].IsSymbol("(")) depth++;
+                    if (t[j].IsSymbol(")")) depth--;
+                    if (depth != 0) continue;
+                    if (t[j].Kind == TokenKind.String) text = true;
+                    if (t[j].Kind == TokenKind.Variable && variable != null && variable(t[j].Text) is string) text = true;
+                    if (t[j].Is("TSQL_CONVERT") && j + 2 <= to && t[j + 2].Kind == TokenKind.String && t[j + 2].Text.Contains("CHAR")) text = true;
+                }
+                if (!text) continue;
+                depth = 0;
+                for (int j = from; j <= to; j++)
+                {
+                    if (t[j].IsSymbol("(")) depth++;
+                    if (t[j].IsSymbol(")")) depth--;
+                    if (depth == 0 && t[j].IsSymbol("+")) t[j] = Sym("||");
+                }
+            }
+        }
+
+        private static bool IsClauseWord(SqlToken t)
+        {
+            switch (t.Text.ToUpperInvariant())
+            {
+                case "SELECT": case "FROM": case "WHERE": case "AND": case "OR": case "AS": case "THEN": case "ELSE": case "WHEN":
+                case "CASE": case "END": case "ON": case "SET": case "VALUES": case "LIKE": case "IN": case "NOT": case "IS":
+                case "ORDER": case "GROUP": case "BY": case "HAVING": case "RETURN": case "PRINT":
+                    return true;
+            }
+            return false;
+        }
+
+        /// <summary>CREATE TABLE: IDENTITY columns become INTEGER PRIMARY KEY AUTOINCREMENT, text columns compare without case,
+        /// and what SQLite doesn't know (CLUSTERED, ON [PRIMARY], WITH (...) options) goes.</summary>
+        private static List<SqlToken> CreateTable(List<SqlToken> t)
+        {
+            int open = t.FindIndex(x => x.IsSymbol("("));
+            if (open < 0) return t;
+            int close = Close(t, open);
+            var parts = Arguments(t, open + 1, close);
+            string identity = null;
+            foreach (var p in parts)
+                if (p.Count > 1 && p[1].Kind == TokenKind.Name) p[1] = new SqlToken(TokenKind.Word, p[1].Text); // [int], [varchar](60)
+            foreach (var p in parts)
+            {
+                int at = p.FindIndex(x => x.Is("IDENTITY"));
+                if (at < 0) continue;
+                int end = at + 1 < p.Count && p[at + 1].IsSymbol("(") ? Close(p, at + 1) : at;
+                p.RemoveRange(at, end - at + 1);
+                bool composite = parts.Any(q => q != p && IsTableKey(q) && KeyColumns(q).Count > 1);
+                if (composite) continue;
+                identity = p[0].Text;
+                var rest = p.Skip(1).SkipWhile(x => x.Kind == TokenKind.Word && !x.Is("NOT") && !x.Is("NULL") && !x.Is("PRIMARY") && !x.Is("DEFAULT") && !x.Is("CONSTRAINT")).ToList();
+                if (rest.Count > 0 && rest[0].IsSymbol("(")) rest.RemoveRange(0, Close(rest, 0) + 1);
+                int pk = rest.FindIndex(x => x.Is("PRIMARY"));
+                if (pk >= 0) rest.RemoveRange(pk, 2);
+                var name = p[0];
+                p.Clear();
+                p.Add(name);
+                p.AddRange(Tokenize("INTEGER PRIMARY KEY AUTOINCREMENT"));
+                p.AddRange(rest);
+            }
+            var kept = new List<List<SqlToken>>();
+            foreach (var p in parts)
+            {
+                p.RemoveAll(x => x.Is("CLUSTERED") || x.Is("NONCLUSTERED"));
+                int with = p.FindIndex(x => x.Is("WITH"));
+                if (with >= 0 && with + 1 < p.Count && p[with + 1].IsSymbol("(")) p.RemoveRange(with, Close(p, with + 1) - with + 1);
+                int onAt = p.FindIndex(x => x.Is("ON"));
+                if (onAt >= 0 && onAt + 1 < p.Count && (p[onAt + 1].Is("PRIMARY") || p[onAt + 1].Text.Equals("PRIMARY", StringComparison.OrdinalIgnoreCase))) p.RemoveRange(onAt, 2);
+                bool tableKey = IsTableKey(p);
+                if (tableKey && identity != null && KeyColumns(p).Count == 1 && KeyColumns(p)[0].Equals(identity, StringComparison.OrdinalIgnoreCase)) continue;
+                if (p.Count > 1 && !tableKey && !p[0].Is("CONSTRAINT") && !p[0].Is("UNIQUE") && !p[0].Is("FOREIGN") && !p[0].Is("CHECK")
+                    && (p[1].Text.IndexOf("CHAR", StringComparison.OrdinalIgnoreCase) >= 0 || p[1].Text.IndexOf("TEXT", StringComparison.OrdinalIgnoreCase) >= 0)
+                    && !p.Any(x => x.Is("COLLATE")))
+                {
+                    int at = 2;
+                    if (at < p.Count && p[at].IsSymbol("(")) at = Close(p, at) + 1;
+                    p.InsertRange(at, new[] { new SqlToken(TokenKind.Word, "COLLATE"), new SqlToken(TokenKind.Word, "NOCASE") });
+                }
+                kept.Add(p);
+            }
+            var r = t.GetRange(0, open + 1);
+            for (int i = 0; i < kept.Count; i++)
+            {
+                if (i > 0) r.Add(Sym(","));
+                r.AddRange(kept[i]);
+            }
+            r.Add(Sym(")"));
+            return r;
+        }
+
+        private static bool IsTableKey(List<SqlToken> p)
+        {
+            return p.Count > 0 && (p[0].Is("PRIMARY") || (p[0].Is("CONSTRAINT") && p.Count > 2 && p[2].Is("PRIMARY")));
+        }
+
+        private static List<string> KeyColumns(List<SqlToken> p)
+        {
+            int open = p.FindIndex(x => x.IsSymbol("("));
+            if (open < 0) return new List<string>();
+            return p.Skip(open + 1).TakeWhile(x => !x.IsSymbol(")")).Where(x => x.Kind == TokenKind.Name || (x.Kind == TokenKind.Word && !x.Is("ASC") && !x.Is("DESC"))).Select(x => x.Text).ToList();
+        }
+    }
+}

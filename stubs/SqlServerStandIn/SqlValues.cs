@@ -1,0 +1,280 @@
+// Stands in for Microsoft SQL Server's data types: how SQLite's values go out as TDS columns, and the
+// T-SQL functions SQLite lacks (CONVERT/CAST, LEFT, RIGHT, LEN, YEAR, MONTH, DAY, DATEADD, DATEDIFF, GETDATE, ...).
+using System;
+using System.Collections.Generic;
+using System.Globalization;
+using System.Linq;
+using System.Text.RegularExpressions;
+using Microsoft.Data.Sqlite;
+
+namespace SqlServerStandIn
+{
+    internal static class SqlValues
+    {
+        private static readonly CultureInfo Inv = CultureInfo.InvariantCulture;
+
+        public static string FormatDate(DateTime t) { return t.ToString("yyyy-MM-dd HH:mm:ss.fff", Inv); }
+
+        public static DateTime? ParseDate(object v)
+        {
+            if (v == null || v is DBNull) return null;
+            if (v is DateTime) return (DateTime)v;
+            if (v is long || v is double) return null;
+            DateTime t;
+            string s = Convert.ToString(v, Inv).Trim();
+            string[] formats = { "yyyy-MM-dd HH:mm:ss.FFFFFFF", "yyyy-MM-dd HH:mm:ss", "yyyy-MM-dd HH:mm", "yyyy-MM-dd", "yyyy-MM-ddTHH:mm:ss.FFFFFFF", "yyyyMMdd", "dd/MM/yyyy", "dd/MM/yyyy HH:mm:ss" };
+            if (DateTime.TryParseExact(s, formats, Inv, DateTimeStyles.None, out t)) return t;
+            return null;
+        }
+
+        public static string ToText(object v)
+        {
+            if (v is double) return ((double)v).ToString("R", Inv);
+            if (v is byte[]) return BitConverter.ToString((byte[])v).Replace("-", "");
+            return Convert.ToString(v, Inv);
+        }
+
+        public static object ToSqlite(object v)
+        {
+            if (v == null || v is DBNull) return DBNull.Value;
+            if (v is bool) return (bool)v ? 1L : 0L;
+            if (v is decimal) return (double)(decimal)v;
+            if (v is DateTime) return FormatDate((DateTime)v);
+            if (v is Guid) return v.ToString();
+            if (v is int || v is short || v is byte) return Convert.ToInt64(v);
+            return v;
+        }
+
+        /// <summary>The column type SQL Server would answer with, from the declared type SQLite reports and the values.</summary>
+        public static Column ColumnFor(string name, string declared, IEnumerable<object> values)
+        {
+            var c = new Column { Name = name };
+            string d = (declared ?? "").ToUpperInvariant();
+            var present = values.Where(x => x != null && !(x is DBNull)).ToList();
+            if (d.Contains("BIT")) c.Kind = ColumnKind.Bit;
+            else if (d.Contains("INT") && !d.Contains("POINT"))
+            {
+                c.Kind = ColumnKind.Int;
+                c.Length = d.Contains("BIGINT") ? 8 : d.Contains("SMALLINT") ? 2 : d.Contains("TINYINT") ? 1 : 4;
+                if (c.Length < 8 && present.Any(x => !(x is long) || (long)x > int.MaxValue || (long)x < int.MinValue)) c.Length = 8;
+                if (present.Any(x => !(x is long))) c.Kind = ColumnKind.NVarChar;
+            }
+            else if (d.Contains("DATE") || d.Contains("TIME"))
+                c.Kind = present.All(x => ParseDate(x) != null) ? ColumnKind.DateTime : ColumnKind.NVarChar;
+            else if (d.Contains("DEC") || d.Contains("NUMERIC") || d.Contains("MONEY"))
+            {
+                c.Kind = ColumnKind.Decimal;
+                var m = Regex.Match(d, @"\(\s*\d+\s*,\s*(\d+)\s*\)");
+                c.Scale = m.Success ? int.Parse(m.Groups[1].Value) : d.Contains("MONEY") ? 4 : 0;
+                if (present.Any(x => !(x is long) && !(x is double))) c.Kind = ColumnKind.NVarChar;
+            }
+            else if (d.Contains("FLOA") || d.Contains("REAL") || d.Contains("DOUB"))
+                c.Kind = present.All(x => x is long || x is double) ? ColumnKind.Float : ColumnKind.NVarChar;
+            else if (d.Contains("CHAR") || d.Contains("TEXT") || d.Contains("CLOB") || d.Contains("UNIQUEIDENTIFIER"))
+                c.Kind = ColumnKind.NVarChar;
+            else if (d.Contains("BLOB") || d.Contains("BINARY") || d.Contains("IMAGE"))
+                c.Kind = ColumnKind.VarBinary;
+            else if (present.Count > 0 && present.All(x => x is long))
+            {
+                c.Kind = ColumnKind.Int;
+                c.Length = present.Any(x => (long)x > int.MaxValue || (long)x < int.MinValue) ? 8 : 4;
+            }
+            else if (present.Count > 0 && present.All(x => x is long || x is double)) c.Kind = ColumnKind.Float;
+            else if (present.Count > 0 && present.All(x => x is byte[])) c.Kind = ColumnKind.VarBinary;
+            else if (d.Length == 0 && LooksLikeDates(present))
+                c.Kind = ColumnKind.DateTime; // GETDATE() and other dates computed in the query
+            else c.Kind = ColumnKind.NVarChar;
+            if (c.Kind == ColumnKind.NVarChar) c.Max = present.Any(x => ToText(x).Length > 4000);
+            if (c.Kind == ColumnKind.VarBinary) c.Max = present.Any(x => !(x is byte[]) || ((byte[])x).Length > 8000);
+            return c;
+        }
+
+        /// <summary>Text values that are all dates as this stand-in writes them (GETDATE(), DATEADD, date parameters).</summary>
+        public static bool LooksLikeDates(IEnumerable<object> values)
+        {
+            var present = values.Where(x => x != null && !(x is DBNull)).ToList();
+            return present.Count > 0 && present.All(x => x is string && Regex.IsMatch((string)x, @"^\d{4}-\d\d-\d\d \d\d:\d\d:\d\d\.\d{3}$"));
+        }
+
+        /// <summary>The type of an output parameter: the one the client declared where it is known.</summary>
+        public static Column ColumnFor(string name, object value, byte tdsType)
+        {
+            switch (tdsType)
+            {
+                case 0x26: return new Column { Name = name, Kind = ColumnKind.Int, Length = value is long && ((long)value > int.MaxValue || (long)value < int.MinValue) ? 8 : 4 };
+                case 0x6A: case 0x6C: return new Column { Name = name, Kind = ColumnKind.Decimal, Scale = 0 };
+                case 0x6D: return new Column { Name = name, Kind = ColumnKind.Float };
+                case 0x68: return new Column { Name = name, Kind = ColumnKind.Bit };
+                case 0x6F: return new Column { Name = name, Kind = ParseDate(value) != null || value == null || value is DBNull ? ColumnKind.DateTime : ColumnKind.NVarChar };
+            }
+            return ColumnFor(name, null, new[] { value });
+        }
+
+        public static void RegisterFunctions(SqliteConnection c)
+        {
+            c.CreateFunction("GETDATE", () => FormatDate(DateTime.Now));
+            c.CreateFunction("GETUTCDATE", () => FormatDate(DateTime.UtcNow));
+            c.CreateFunction("NEWID", () => Guid.NewGuid().ToString().ToUpperInvariant());
+            c.CreateFunction("TSQL_LEFT", (object s, long n) => s == null || s is DBNull ? null : Cut(ToText(s), 0, n));
+            c.CreateFunction("TSQL_RIGHT", (object s, long n) => s == null || s is DBNull ? null : Right(ToText(s), n));
+            c.CreateFunction("TSQL_LEN", (object s) => s == null || s is DBNull ? (long?)null : ToText(s).TrimEnd(' ').Length);
+            c.CreateFunction("CHARINDEX", (object find, object s) => s == null || s is DBNull || find == null || find is DBNull ? (long?)null : ToText(s).IndexOf(ToText(find), StringComparison.OrdinalIgnoreCase) + 1);
+            c.CreateFunction("YEAR", (object d) => Part(d, t => t.Year));
+            c.CreateFunction("MONTH", (object d) => Part(d, t => t.Month));
+            c.CreateFunction("DAY", (object d) => Part(d, t => t.Day));
+            c.CreateFunction("TSQL_DATEPART", (string part, object d) => Part(d, t => DatePart(part, t)));
+            c.CreateFunction("TSQL_DATEADD", (string part, long n, object d) => ParseDate(d) == null ? null : FormatDate(DateAdd(part, n, ParseDate(d).Value)));
+            c.CreateFunction("TSQL_DATEDIFF", (string part, object a, object b) => ParseDate(a) == null || ParseDate(b) == null ? (long?)null : DateDiff(part, ParseDate(a).Value, ParseDate(b).Value));
+            c.CreateFunction("QUOTENAME", (object s) => s == null || s is DBNull ? null : "[" + ToText(s).Replace("]", "]]") + "]");
+            c.CreateFunction("OBJECT_ID", (object name) => ObjectId(c, name));
+            c.CreateFunction("OBJECT_ID", (object name, object type) => ObjectId(c, name));
+            c.CreateFunction("TSQL_CONVERT", (string type, object v, object style) => ConvertTo(type, v, style));
+        }
+
+        /// <summary>OBJECT_ID: the table's or view's rowid in sqlite_master, or NULL when there is none.</summary>
+        private static long? ObjectId(SqliteConnection c, object name)
+        {
+            if (name == null || name is DBNull) return null;
+            string n = ToText(name);
+            n = n.Substring(n.LastIndexOf('.') + 1).Trim('[', ']', '"');
+            using (var cmd = c.CreateCommand())
+            {
+                cmd.CommandText = "SELECT rowid FROM sqlite_master WHERE type IN ('table', 'view') AND name = @n COLLATE NOCASE";
+                cmd.Parameters.AddWithValue("@n", n);
+                object id = cmd.ExecuteScalar();
+                return id == null ? (long?)null : Convert.ToInt64(id);
+            }
+        }
+
+        private static string Cut(string s, long from, long n) { return s.Substring((int)from, (int)Math.Max(0, Math.Min(n, s.Length - from))); }
+        private static string Right(string s, long n) { n = Math.Max(0, Math.Min(n, s.Length)); return s.Substring(s.Length - (int)n); }
+        private static long? Part(object d, Func<DateTime, long> f) { var t = ParseDate(d); return t == null ? (long?)null : f(t.Value); }
+
+        private static string Unit(string part)
+        {
+            switch (part.ToUpperInvariant())
+            {
+                case "YY": case "YYYY": case "YEAR": return "Y";
+                case "MM": case "M": case "MONTH": return "M";
+                case "DD": case "D": case "DAY": case "DY": case "Y": case "DAYOFYEAR": return "D";
+                case "HH": case "HOUR": return "H";
+                case "MI": case "N": case "MINUTE": return "N";
+                case "SS": case "S": case "SECOND": return "S";
+                case "WK": case "WW": case "WEEK": return "W";
+                case "DW": case "WEEKDAY": return "DW";
+                case "Q": case "QQ": case "QUARTER": return "Q";
+                default: return "MS";
+            }
+        }
+
+        private static long DatePart(string part, DateTime t)
+        {
+            switch (Unit(part))
+            {
+                case "Y": return t.Year;
+                case "M": return t.Month;
+                case "D": return part.ToUpperInvariant().StartsWith("D") && part.Length <= 3 && part.ToUpperInvariant() != "DY" ? t.Day : t.DayOfYear;
+                case "H": return t.Hour;
+                case "N": return t.Minute;
+                case "S": return t.Second;
+                case "W": return CultureInfo.InvariantCulture.Calendar.GetWeekOfYear(t, CalendarWeekRule.FirstDay, DayOfWeek.Sunday);
+                case "DW": return (long)t.DayOfWeek + 1;
+                case "Q": return (t.Month + 2) / 3;
+                default: return t.Millisecond;
+            }
+        }
+
+        private static DateTime DateAdd(string part, long n, DateTime t)
+        {
+            switch (Unit(part))
+            {
+                case "Y": return t.AddYears((int)n);
+                case "M": return t.AddMonths((int)n);
+                case "Q": return t.AddMonths((int)n * 3);
+                case "W": return t.AddDays(n * 7);
+                case "H": return t.AddHours(n);
+                case "N": return t.AddMinutes(n);
+                case "S": return t.AddSeconds(n);
+                case "MS": return t.AddMilliseconds(n);
+                default: return t.AddDays(n);
+            }
+        }
+
+        private static long DateDiff(string part, DateTime a, DateTime b)
+        {
+            switch (Unit(part))
+            {
+                case "Y": return b.Year - a.Year;
+                case "M": return (b.Year - a.Year) * 12 + b.Month - a.Month;
+                case "Q": return (b.Year - a.Year) * 4 + (b.Month - 1) / 3 - (a.Month - 1) / 3;
+                case "W": return (long)Math.Floor((b.Date.AddDays(-(int)b.DayOfWeek) - a.Date.AddDays(-(int)a.DayOfWeek)).TotalDays / 7);
+                case "H": return (long)Math.Floor((new DateTime(b.Year, b.Month, b.Day, b.Hour, 0, 0) - new DateTime(a.Year, a.Month, a.Day, a.Hour, 0, 0)).TotalHours);
+                case "N": return (long)Math.Floor((b - a).TotalMinutes);
+                case "S": return (long)Math.Floor((b - a).TotalSeconds);
+                case "MS": return (long)(b - a).TotalMilliseconds;
+                default: return (long)(b.Date - a.Date).TotalDays;
+            }
+        }
+
+        private static object ConvertTo(string type, object v, object style)
+        {
+            if (v == null || v is DBNull) return null;
+            string t = type.ToUpperInvariant();
+            int length = int.MaxValue;
+            var m = Regex.Match(t, @"\((\d+)");
+            if (m.Success) length = int.Parse(m.Groups[1].Value);
+            if (t.Contains("CHAR") || t.Contains("TEXT"))
+            {
+                string s;
+                var date = v is string && style != null && !(style is DBNull) ? ParseDate(v) : null;
+                if (date != null)
+                {
+                    switch (Convert.ToInt32(style))
+                    {
+                        case 103: s = date.Value.ToString("dd/MM/yyyy", Inv); break;
+                        case 101: s = date.Value.ToString("MM/dd/yyyy", Inv); break;
+                        case 112: s = date.Value.ToString("yyyyMMdd", Inv); break;
+                        case 108: s = date.Value.ToString("HH:mm:ss", Inv); break;
+                        case 120: case 20: s = date.Value.ToString("yyyy-MM-dd HH:mm:ss", Inv); break;
+                        case 23: s = date.Value.ToString("yyyy-MM-dd", Inv); break;
+                        default: s = date.Value.ToString("yyyy-MM-dd HH:mm:ss.fff", Inv); break;
+                    }
+                }
+                else s = ToText(v);
+                if (!m.Success && !t.Contains("MAX") && !t.Contains("TEXT")) length = 30;
+                return s.Length > length ? s.Substring(0, length) : s;
+            }
+            if (t.StartsWith("DATE") || t.Contains("DATETIME"))
+            {
+                DateTime? d = ParseDate(v);
+                if (d == null && v is string && style != null && !(style is DBNull) && Convert.ToInt32(style) == 103)
+                {
+                    DateTime x;
+                    if (DateTime.TryParseExact((string)v, new[] { "dd/MM/yyyy", "dd/MM/yyyy HH:mm:ss" }, Inv, DateTimeStyles.None, out x)) d = x;
+                }
+                if (d == null) return v;
+                return t == "DATE" ? FormatDate(d.Value.Date) : FormatDate(d.Value);
+            }
+            if (t.Contains("INT") || t == "BIT")
+            {
+                if (v is long) return t == "BIT" ? ((long)v != 0 ? 1L : 0L) : v;
+                if (v is double) return (long)Math.Truncate((double)v);
+                long l; double dd;
+                if (long.TryParse(ToText(v).Trim(), NumberStyles.Integer, Inv, out l)) return l;
+                if (double.TryParse(ToText(v).Trim(), NumberStyles.Float, Inv, out dd)) return (long)Math.Truncate(dd);
+                return v;
+            }
+            if (t.Contains("DEC") || t.Contains("NUMERIC") || t.Contains("MONEY") || t.Contains("FLOAT") || t.Contains("REAL"))
+            {
+                double dd;
+                if (v is long || v is double) dd = Convert.ToDouble(v);
+                else if (!double.TryParse(ToText(v).Trim(), NumberStyles.Float, Inv, out dd)) return v;
+                var sm = Regex.Match(t, @",\s*(\d+)");
+                if (sm.Success) dd = Math.Round(dd, int.Parse(sm.Groups[1].Value));
+                else if (t.Contains("DEC") || t.Contains("NUMERIC")) dd = Math.Round(dd);
+                return dd;
+            }
+            return v;
+        }
+    }
+}

@@ -1,0 +1,172 @@
+// Stands in for Microsoft SQL Server's reading of RPC parameters in a TDS request (TYPE_INFO and values).
+using System;
+using System.Text;
+
+namespace SqlServerStandIn
+{
+    internal sealed class RpcParameter
+    {
+        public string Name;
+        public bool Output;
+        public byte Type;
+        public object Value;
+    }
+
+    internal sealed class TdsReader
+    {
+        private readonly byte[] _m;
+        public int Position;
+
+        public TdsReader(byte[] message, int position)
+        {
+            _m = message;
+            Position = position;
+        }
+
+        public byte Byte() { return _m[Position++]; }
+        public int UInt16() { int v = BitConverter.ToUInt16(_m, Position); Position += 2; return v; }
+        public int Int32() { int v = BitConverter.ToInt32(_m, Position); Position += 4; return v; }
+        public byte[] Bytes(int n) { var b = new byte[n]; Buffer.BlockCopy(_m, Position, b, 0, n); Position += n; return b; }
+        public string Unicode(int chars) { string s = Encoding.Unicode.GetString(_m, Position, chars * 2); Position += chars * 2; return s; }
+
+        public RpcParameter Parameter()
+        {
+            var p = new RpcParameter();
+            p.Name = Unicode(Byte());
+            p.Output = (Byte() & 0x01) != 0;
+            p.Type = Byte();
+            p.Value = Value(p.Type);
+            return p;
+        }
+
+        private object Value(byte type)
+        {
+            switch (type)
+            {
+                case 0x26: // INTN
+                {
+                    Byte(); int len = Byte();
+                    if (len == 0) return DBNull.Value;
+                    if (len == 1) return (long)Byte();
+                    if (len == 2) { long v = BitConverter.ToInt16(_m, Position); Position += 2; return v; }
+                    if (len == 4) return (long)Int32();
+                    long l = BitConverter.ToInt64(_m, Position); Position += 8; return l;
+                }
+                case 0x68: // BITN
+                {
+                    Byte(); int len = Byte();
+                    return len == 0 ? (object)DBNull.Value : (long)(Byte() != 0 ? 1 : 0);
+                }
+                case 0x6D: // FLTN
+                {
+                    Byte(); int len = Byte();
+                    if (len == 0) return DBNull.Value;
+                    if (len == 4) { double f = BitConverter.ToSingle(_m, Position); Position += 4; return f; }
+                    double d = BitConverter.ToDouble(_m, Position); Position += 8; return d;
+                }
+                case 0x6E: // MONEYN
+                {
+                    Byte(); int len = Byte();
+                    if (len == 0) return DBNull.Value;
+                    if (len == 4) return (double)(Int32() / 10000m);
+                    long hi = Int32(); long lo = (uint)Int32();
+                    return (double)(((hi << 32) | lo) / 10000m);
+                }
+                case 0x6F: // DATETIMN
+                {
+                    Byte(); int len = Byte();
+                    if (len == 0) return DBNull.Value;
+                    if (len == 4)
+                    {
+                        int days = UInt16(), minutes = UInt16();
+                        return SqlValues.FormatDate(new DateTime(1900, 1, 1).AddDays(days).AddMinutes(minutes));
+                    }
+                    int d = Int32(); uint ticks = (uint)Int32();
+                    return SqlValues.FormatDate(new DateTime(1900, 1, 1).AddDays(d).AddMilliseconds(Math.Round(ticks * 10 / 3.0)));
+                }
+                case 0x6A: case 0x6C: // DECIMALN, NUMERICN
+                {
+                    Byte(); Byte(); int scale = Byte(); int len = Byte();
+                    if (len == 0) return DBNull.Value;
+                    bool positive = Byte() == 1;
+                    var mag = new byte[17];
+                    Buffer.BlockCopy(_m, Position, mag, 0, len - 1); Position += len - 1;
+                    var big = new System.Numerics.BigInteger(mag);
+                    decimal v = (decimal)big;
+                    for (int i = 0; i < scale; i++) v /= 10;
+                    return (double)(positive ? v : -v);
+                }
+                case 0x24: // GUID
+                {
+                    Byte(); int len = Byte();
+                    return len == 0 ? (object)DBNull.Value : new Guid(Bytes(16)).ToString();
+                }
+                case 0x28: // DATEN
+                {
+                    int len = Byte();
+                    if (len == 0) return DBNull.Value;
+                    int days = _m[Position] | (_m[Position + 1] << 8) | (_m[Position + 2] << 16); Position += 3;
+                    return SqlValues.FormatDate(new DateTime(1, 1, 1).AddDays(days));
+                }
+                case 0x2A: // DATETIME2N
+                {
+                    int scale = Byte(); int len = Byte();
+                    if (len == 0) return DBNull.Value;
+                    int timeLen = len - 3;
+                    long time = 0;
+                    for (int i = 0; i < timeLen; i++) time |= (long)_m[Position + i] << (8 * i);
+                    Position += timeLen;
+                    int days = _m[Position] | (_m[Position + 1] << 8) | (_m[Position + 2] << 16); Position += 3;
+                    for (int i = scale; i < 7; i++) time *= 10;
+                    return SqlValues.FormatDate(new DateTime(1, 1, 1).AddDays(days).AddTicks(time));
+                }
+                case 0xE7: case 0xEF: case 0xA7: case 0xAF: // NVARCHAR, NCHAR, VARCHAR, CHAR
+                {
+                    bool unicode = type == 0xE7 || type == 0xEF;
+                    int max = UInt16(); Bytes(5);
+                    byte[] data = max == 0xFFFF ? Plp() : Short();
+                    if (data == null) return DBNull.Value;
+                    return unicode ? Encoding.Unicode.GetString(data) : Encoding.GetEncoding(1252).GetString(data);
+                }
+                case 0xA5: case 0xAD: // VARBINARY, BINARY
+                {
+                    int max = UInt16();
+                    byte[] data = max == 0xFFFF ? Plp() : Short();
+                    return data == null ? (object)DBNull.Value : data;
+                }
+                case 0x63: case 0x23: case 0x22: // NTEXT, TEXT, IMAGE
+                {
+                    Int32();
+                    if (type != 0x22) Bytes(5);
+                    int len = Int32();
+                    if (len == -1) return DBNull.Value;
+                    byte[] data = Bytes(len);
+                    if (type == 0x22) return data;
+                    return type == 0x63 ? Encoding.Unicode.GetString(data) : Encoding.GetEncoding(1252).GetString(data);
+                }
+                default:
+                    throw new NotSupportedException("TDS type 0x" + type.ToString("X2") + " is not supported as a parameter.");
+            }
+        }
+
+        private byte[] Short()
+        {
+            int len = UInt16();
+            return len == 0xFFFF ? null : Bytes(len);
+        }
+
+        private byte[] Plp()
+        {
+            long total = BitConverter.ToInt64(_m, Position); Position += 8;
+            if (total == -1) return null;
+            var ms = new System.IO.MemoryStream();
+            while (true)
+            {
+                int chunk = Int32();
+                if (chunk == 0) break;
+                ms.Write(_m, Position, chunk); Position += chunk;
+            }
+            return ms.ToArray();
+        }
+    }
+}

@@ -1,0 +1,252 @@
+// Stands in for Microsoft SQL Server's side of one TDS 7.x connection: pre-login (no encryption), login7,
+// SQL batches, RPC requests (sp_executesql, sp_setapprole, other procedures) and transaction manager requests.
+using System;
+using System.Collections.Generic;
+using System.IO;
+using System.Net.Sockets;
+using System.Text;
+
+namespace SqlServerStandIn
+{
+    internal sealed class TdsSession
+    {
+        private readonly TcpClient _client;
+        private readonly NetworkStream _stream;
+        private readonly SqlEngine _engine;
+        private SqlSession _session;
+        private int _packetSize = 4096;
+
+        public TdsSession(TcpClient client, SqlEngine engine)
+        {
+            _client = client;
+            _stream = client.GetStream();
+            _engine = engine;
+        }
+
+        public void Run()
+        {
+            try
+            {
+                while (true)
+                {
+                    byte type, status;
+                    byte[] message = ReadMessage(out type, out status);
+                    if (message == null) break;
+                    if ((status & 0x08) != 0 && _session != null) _session.Reset();
+                    var output = new TokenWriter();
+                    try
+                    {
+                        switch (type)
+                        {
+                            case 0x12: SendPreLoginResponse(); continue;
+                            case 0x10: Login(message, output); break;
+                            case 0x01: Batch(message, output); break;
+                            case 0x03: Rpc(message, output); break;
+                            case 0x0E: TransactionManager(message, output); break;
+                            case 0x06: output.Done(0x20, 0, 0); break;
+                            default: throw new NotSupportedException("TDS message type 0x" + type.ToString("X2") + " is not supported.");
+                        }
+                    }
+                    catch (NotSupportedException ex)
+                    {
+                        output = new TokenWriter();
+                        output.Error(4002, "The incoming tabular data stream (TDS) protocol stream is incorrect. " + ex.Message, 16);
+                        output.Done(0x02, 0, 0);
+                    }
+                    Send(0x04, output.ToArray());
+                }
+            }
+            catch (IOException) { }
+            catch (SocketException) { }
+            catch (ObjectDisposedException) { }
+            catch (Exception ex) { Console.Error.WriteLine(ex); }
+            finally
+            {
+                if (_session != null) _session.Dispose();
+                _client.Close();
+            }
+        }
+
+        private byte[] ReadMessage(out byte type, out byte status)
+        {
+            type = 0; status = 0;
+            var body = new MemoryStream();
+            var header = new byte[8];
+            while (true)
+            {
+                if (!ReadExactly(header, 8)) return null;
+                type = header[0];
+                status |= header[1];
+                int length = (header[2] << 8) | header[3];
+                var data = new byte[length - 8];
+                if (!ReadExactly(data, data.Length)) return null;
+                body.Write(data, 0, data.Length);
+                if ((header[1] & 0x01) != 0) return body.ToArray();
+            }
+        }
+
+        private bool ReadExactly(byte[] buffer, int count)
+        {
+            int read = 0;
+            while (read < count)
+            {
+                int n = _stream.Read(buffer, read, count - read);
+                if (n <= 0) return false;
+                read += n;
+            }
+            return true;
+        }
+
+        private void Send(byte type, byte[] data)
+        {
+            int max = _packetSize - 8, offset = 0;
+            byte packetId = 1;
+            do
+            {
+                int n = Math.Min(max, data.Length - offset);
+                bool last = offset + n >= data.Length;
+                var packet = new byte[n + 8];
+                packet[0] = type;
+                packet[1] = (byte)(last ? 1 : 0);
+                packet[2] = (byte)((n + 8) >> 8);
+                packet[3] = (byte)(n + 8);
+                packet[6] = packetId++;
+                Buffer.BlockCopy(data, offset, packet, 8, n);
+                _stream.Write(packet, 0, packet.Length);
+                offset += n;
+            } while (offset < data.Length);
+        }
+
+        private void SendPreLoginResponse()
+        {
+            // VERSION, ENCRYPTION (2: not supported), INSTOPT, THREADID, MARS, terminator.
+            var options = new List<KeyValuePair<byte, byte[]>>
+            {
+                new KeyValuePair<byte, byte[]>(0, new byte[] { 14, 0, 0x0C, 0x1C, 0, 0 }),
+                new KeyValuePair<byte, byte[]>(1, new byte[] { 2 }),
+                new KeyValuePair<byte, byte[]>(2, new byte[] { 0 }),
+                new KeyValuePair<byte, byte[]>(3, new byte[0]),
+                new KeyValuePair<byte, byte[]>(4, new byte[] { 0 }),
+            };
+            var ms = new MemoryStream();
+            int offset = options.Count * 5 + 1;
+            foreach (var o in options)
+            {
+                ms.WriteByte(o.Key);
+                ms.WriteByte((byte)(offset >> 8)); ms.WriteByte((byte)offset);
+                ms.WriteByte((byte)(o.Value.Length >> 8)); ms.WriteByte((byte)o.Value.Length);
+                offset += o.Value.Length;
+            }
+            ms.WriteByte(0xFF);
+            foreach (var o in options) ms.Write(o.Value, 0, o.Value.Length);
+            Send(0x04, ms.ToArray());
+        }
+
+        private void Login(byte[] m, TokenWriter output)
+        {
+            int requested = BitConverter.ToInt32(m, 8);
+            int dbOffset = BitConverter.ToUInt16(m, 68), dbLength = BitConverter.ToUInt16(m, 70);
+            string database = dbLength > 0 ? Encoding.Unicode.GetString(m, dbOffset, dbLength * 2) : "master";
+            _session = _engine.Open();
+            output.EnvChange(1, database, "master");
+            output.EnvChangeBytes(7, new byte[] { 0x09, 0x04, 0xD0, 0x00, 0x34 }, new byte[0]);
+            output.EnvChange(2, "us_english", "");
+            output.LoginAck();
+            if (requested >= 512 && requested <= 32767) _packetSize = requested;
+            output.EnvChange(4, _packetSize.ToString(), "4096");
+            output.Done(0, 0, 0);
+        }
+
+        private static int SkipAllHeaders(byte[] m)
+        {
+            return m.Length >= 4 ? BitConverter.ToInt32(m, 0) : 0;
+        }
+
+        private void Batch(byte[] m, TokenWriter output)
+        {
+            int start = SkipAllHeaders(m);
+            string sql = Encoding.Unicode.GetString(m, start, m.Length - start);
+            _session.ExecuteBatch(sql, new Dictionary<string, object>(StringComparer.OrdinalIgnoreCase), output, false);
+        }
+
+        private void TransactionManager(byte[] m, TokenWriter output)
+        {
+            int p = SkipAllHeaders(m);
+            int request = BitConverter.ToUInt16(m, p);
+            try
+            {
+                switch (request)
+                {
+                    case 5: _session.Begin(output); break;
+                    case 7: _session.Commit(output); break;
+                    case 8: _session.Rollback(output); break;
+                    case 9: break;
+                    default: throw new SqlServerError(8501, "Distributed transactions are not supported.");
+                }
+                output.Done(0, 0, 0);
+            }
+            catch (SqlServerError e)
+            {
+                output.Error(e.Number, e.Message, 16);
+                output.Done(0x02, 0, 0);
+            }
+        }
+
+        private void Rpc(byte[] m, TokenWriter output)
+        {
+            var r = new TdsReader(m, SkipAllHeaders(m));
+            string name;
+            int nameLength = r.UInt16();
+            if (nameLength == 0xFFFF)
+            {
+                int id = r.UInt16();
+                name = id == 10 ? "sp_executesql" : "sp_procid" + id;
+            }
+            else name = r.Unicode(nameLength);
+            r.UInt16();
+            var parameters = new List<RpcParameter>();
+            while (r.Position < m.Length && m[r.Position] != 0xFF && m[r.Position] != 0x80)
+                parameters.Add(r.Parameter());
+
+            string proc = name.Trim('[', ']');
+            int dot = proc.LastIndexOf('.');
+            if (dot >= 0) proc = proc.Substring(dot + 1).Trim('[', ']');
+            if (proc.Equals("sp_executesql", StringComparison.OrdinalIgnoreCase))
+            {
+                string sql = parameters.Count > 0 ? Convert.ToString(parameters[0].Value) : "";
+                var values = new Dictionary<string, object>(StringComparer.OrdinalIgnoreCase);
+                for (int i = 2; i < parameters.Count; i++) values[parameters[i].Name] = parameters[i].Value;
+                bool ok = _session.ExecuteBatch(sql, values, output, true);
+                output.ReturnStatus(ok ? 0 : 1);
+                for (int i = 2; i < parameters.Count; i++)
+                    if (parameters[i].Output)
+                    {
+                        object v;
+                        values.TryGetValue(parameters[i].Name, out v);
+                        output.ReturnValue(i, parameters[i], v);
+                    }
+                output.Done(0, 0, 0, 0xFE);
+            }
+            else if (proc.StartsWith("sp_procedure_params", StringComparison.OrdinalIgnoreCase))
+            {
+                // SqlCommandBuilder.DeriveParameters: no procedure here has parameters (SqlClient then says it doesn't exist).
+                var columns = new List<Column> { new Column { Name = "PARAMETER_NAME", Kind = ColumnKind.NVarChar } };
+                output.ColMetadata(columns);
+                output.Done(0x10, 0xC1, 0, 0xFF);
+                output.ReturnStatus(0);
+                output.Done(0, 0, 0, 0xFE);
+            }
+            else if (proc.Equals("sp_setapprole", StringComparison.OrdinalIgnoreCase)
+                  || proc.Equals("sp_unsetapprole", StringComparison.OrdinalIgnoreCase))
+            {
+                output.ReturnStatus(0);
+                output.Done(0, 0, 0, 0xFE);
+            }
+            else
+            {
+                output.Error(2812, "Could not find stored procedure '" + name + "'.", 16, 62);
+                output.Done(0x02, 0, 0, 0xFE);
+            }
+        }
+    }
+}
