@@ -290,7 +290,7 @@ Public Class DTOBoletoGenerico
     ''' Not part of IBoletoGenerico, so a caller holding only the interface cannot read or set
     ''' this value.
     ''' </summary>
-    Public Property CodEmpresa As Integer
+    Public Property CodEmpresa As Integer Implements IBoletoGenerico.CodEmpresa
 
     Public Property ConfigBanco As Dictionary(Of String, String) Implements IBoletoGenerico.ConfigBanco
 
@@ -298,7 +298,7 @@ Public Class DTOBoletoGenerico
     ''' Not part of IBoletoGenerico, so a caller holding only the interface cannot read or set
     ''' this value.
     ''' </summary>
-    Public Property Hibrido As Boolean
+    Public Property Hibrido As Boolean Implements IBoletoGenerico.Hibrido
 
 #End Region
 
@@ -308,7 +308,7 @@ Public Class DTOBoletoGenerico
     ''' Releases nothing. No finalizer is declared, so this call only suppresses finalization
     ''' and has no other effect.
     ''' </summary>
-    Public Sub Dispose()
+    Public Sub Dispose() Implements IDisposable.Dispose
         GC.SuppressFinalize(Me)
     End Sub
 
@@ -392,7 +392,7 @@ Public Class Beneficiario
 
     Public Property DigitoVerificadorAgencia As String Implements IBeneficiario.DigitoVerificadorAgencia
 
-    Public Sub Dispose()
+    Public Sub Dispose() Implements IDisposable.Dispose
         GC.SuppressFinalize(Me)
     End Sub
 End Class
@@ -410,7 +410,7 @@ Public Class Debito
 
     Public Property DigitoVerificadorConta As String Implements IDebito.DigitoVerificadorConta
 
-    Public Sub Dispose()
+    Public Sub Dispose() Implements IDisposable.Dispose
         GC.SuppressFinalize(Me)
     End Sub
 End Class
@@ -458,7 +458,7 @@ Public Class Pagador
         End If
     End Sub
 
-    Public Sub Dispose()
+    Public Sub Dispose() Implements IDisposable.Dispose
         GC.SuppressFinalize(Me)
     End Sub
 
@@ -481,7 +481,7 @@ Public Class GrupoEmailPagador
 
     Public Property Email As String Implements IGrupoEmailPagador.Email
 
-    Public Sub Dispose()
+    Public Sub Dispose() Implements IDisposable.Dispose
         GC.SuppressFinalize(Me)
     End Sub
 
@@ -509,7 +509,7 @@ Public Class SacadorAvalista
 
     Public Property Cep As String Implements ISacadorAvalista.Cep
 
-    Public Sub Dispose()
+    Public Sub Dispose() Implements IDisposable.Dispose
         GC.SuppressFinalize(Me)
     End Sub
 

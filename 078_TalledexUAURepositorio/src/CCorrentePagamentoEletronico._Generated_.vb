@@ -678,8 +678,7 @@ Private hl as CCorrrentePagamentoEletronicoColumnNames
 ''' Exposes the column-name constants to COM callers. The nested classes marked
 ''' ComVisible(False) stay hidden from COM.
 ''' </summary>
-<ClassInterface(ClassInterfaceType.None),  _
-ComClass()>  _
+<ComClass()>  _
 Public Class CCorrrentePagamentoEletronicoColumnNames
 
 

@@ -31,7 +31,7 @@ Public Class FEstoque
     ''' <summary>
     ''' Runs raw SQL text without the Try block that LoadDefaultView has.
     ''' </summary>
-    Public Sub CarregarConsulta(ByVal query As String)
+    Public Sub CarregarConsulta(ByVal query As String) Implements IListable.CarregarConsulta
         Dim list As ListDictionary = Nothing
         Me.LoadFromSql(query, list, CommandTypeEnum.adCmdText)
     End Sub

@@ -32,7 +32,7 @@ Public Class Ferias
     ''' <summary>
     ''' Runs raw SQL text, like loadDefaultView, but without the Try block.
     ''' </summary>
-    Public Sub CarregarConsulta(ByVal query As String)
+    Public Sub CarregarConsulta(ByVal query As String) Implements IListable.CarregarConsulta
         Dim list As ListDictionary = Nothing
         Me.LoadFromSql(query, list, CommandTypeEnum.adCmdText)
     End Sub

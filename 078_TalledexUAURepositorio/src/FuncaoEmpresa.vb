@@ -24,7 +24,7 @@ Public Class FuncaoEmpresa
         End Get
     End Property
 
-    Public Sub CarregarConsulta(ByVal query As String)
+    Public Sub CarregarConsulta(ByVal query As String) Implements IListable.CarregarConsulta
         Dim list As ListDictionary = Nothing
         Me.LoadFromSql(query, list, CommandTypeEnum.adCmdText)
     End Sub

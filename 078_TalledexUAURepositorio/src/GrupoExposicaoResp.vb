@@ -560,7 +560,6 @@ Public MustInherit Class _GrupoExposicaoResp
 		
 	End Class
 	
-	<System.Runtime.InteropServices.ClassInterfaceAttribute(System.Runtime.InteropServices.ClassInterfaceType.None)> _
 	<ComClassAttribute()> _
 	Public class GrupoExposicaoRespColumnNames 
 

@@ -235,7 +235,7 @@ Public Class HistoricoFuncaoEmpresa
                 .Where.DataInicio_HFunEmp.Value = dataInicio
                 ' Rows whose action is the delete action are left out, so history that records
                 ' an exclusion is never returned.
-                .Where.Acao_HFunEmp.Operator = WhereParameter.Operand.Different
+                .Where.Acao_HFunEmp.Operator = WhereParameter.Operand.NotEqual
                 .Where.Acao_HFunEmp.Value = Geral.Enumerador.enumACao.Exclusao
 
                 ' With no end date the end column is left unfiltered.

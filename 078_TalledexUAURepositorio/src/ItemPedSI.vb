@@ -7,7 +7,7 @@ Public Class ItemPedSI
     Inherits _ItemPedSI
     Implements IListable
 
-    Public Sub CarregarConsulta(query As String)
+    Public Sub CarregarConsulta(query As String) Implements IListable.CarregarConsulta
         Me.LoadFromSql(query)
     End Sub
 

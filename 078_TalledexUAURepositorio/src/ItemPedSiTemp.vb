@@ -3,7 +3,7 @@ Public Class ItemPedSiTemp
     Inherits _ItemPedSiTemp
     Implements IListable
 
-    Public Sub CarregarConsulta(query As String)
+    Public Sub CarregarConsulta(query As String) Implements IListable.CarregarConsulta
         Me.LoadFromSql(query)
     End Sub
 

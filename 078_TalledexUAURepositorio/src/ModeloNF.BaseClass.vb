@@ -135,7 +135,7 @@ Public MustInherit Class _ModeloNF
     ''' These are instance properties because the constants in ColumnNames are not exposed to COM.
     ''' Keep both lists in step with the table.
     ''' </summary>
-    <ClassInterface(ClassInterfaceType.None), ComClass()> _
+    <ComClass()> _
 	Public Class ModeloNFColumnNames 
 
 			Public ReadOnly Property Num_mnf As String

@@ -1,11 +1,10 @@
 Partial Public Class _PlanilhaGe
-    <ComClass>
     Partial Public Class PlanilhaGeColumnNames
         Implements _PlanilhaGe.PlanilhaGeColumnNames._PlanilhaGeColumnNames
 
         ''' <summary>
-        ''' Each property returns a database column name as a fixed string. The class is marked
-        ''' ComClass, so these members are reachable from COM callers, unlike the Parameters class.
+        ''' Each property returns a database column name as a fixed string. The class implements
+        ''' _PlanilhaGeColumnNames, so these members are reachable through it, unlike the Parameters class.
         ''' Renaming a property changes the interface member it implements. Changing a returned
         ''' string changes which column callers look up.
         ''' </summary>

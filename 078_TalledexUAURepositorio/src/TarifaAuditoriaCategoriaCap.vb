@@ -28,7 +28,7 @@ Public Class TarifaAuditoriaCategoriaCap
 	''' <summary>
 	''' Callers going through IListable know this as CarregarDados, and the SQL runs as given.
 	''' </summary>
-	Public Sub CarregarConsulta(ByVal query As String) Implements IListable.CarregarDados
+	Public Sub CarregarConsulta(ByVal query As String) Implements IListable.CarregarConsulta
 		Me.LoadFromSql(query)
 	End Sub
 End Class

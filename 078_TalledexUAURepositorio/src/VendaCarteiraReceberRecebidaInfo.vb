@@ -11,7 +11,7 @@ Imports Talledex.UAU.DAL
 ''' reordering public members shifts that interface and breaks COM clients bound to the old
 ''' layout.
 ''' </summary>
-<ClassInterface(ClassInterfaceType.AutoDual)> _
+<Serializable(), ClassInterface(ClassInterfaceType.AutoDual)> _
 Public Class VendaCarteiraReceberRecebidaInfo
     Inherits Info
 

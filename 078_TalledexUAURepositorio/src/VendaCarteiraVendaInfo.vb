@@ -9,7 +9,7 @@ Imports Talledex.UAU.DAL
 ''' One sale within a receivables portfolio. Under AutoDual the public members form the COM
 ''' interface, so their set and order must stay stable for early-bound COM clients.
 ''' </summary>
-<ClassInterface(ClassInterfaceType.AutoDual)> _
+<Serializable(), ClassInterface(ClassInterfaceType.AutoDual)> _
 Public Class VendaCarteiraVendaInfo
     Inherits Info
 

@@ -9,7 +9,7 @@ Imports Talledex.UAU.DAL
 ''' A buyer row in the sale history. AutoDual exposes the public members as a COM dual
 ''' interface, so keep their set and order stable for COM clients.
 ''' </summary>
-<ClassInterface(ClassInterfaceType.AutoDual)> _
+<Serializable(), ClassInterface(ClassInterfaceType.AutoDual)> _
 Public Class VendaClienteHistInfo
     Inherits Info
 

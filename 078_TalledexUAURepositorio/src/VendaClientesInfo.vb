@@ -9,7 +9,7 @@ Imports Talledex.UAU.DAL
 ''' One buyer row of a sale. COM sees the public members through an AutoDual interface, so keep
 ''' their set and order stable.
 ''' </summary>
-<ClassInterface(ClassInterfaceType.AutoDual)> _
+<Serializable(), ClassInterface(ClassInterfaceType.AutoDual)> _
 Public Class VendaClientesInfo
     Inherits Info
 

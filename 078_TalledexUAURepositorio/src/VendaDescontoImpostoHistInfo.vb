@@ -10,7 +10,7 @@ Imports Talledex.UAU.DAL
 ''' strings, so an unset getter returns 0, Nothing or the type default rather than throwing.
 ''' Under AutoDual, keep the set and order of the public members stable for COM clients.
 ''' </summary>
-<ClassInterface(ClassInterfaceType.AutoDual)> _
+<Serializable(), ClassInterface(ClassInterfaceType.AutoDual)> _
 Public Class VendaDescontoImpostoHistInfo
     Inherits Info
 

@@ -11,7 +11,7 @@ Imports Talledex.UAU.DAL
 ''' defaults instead of throwing. Under AutoDual, keep the public members stable for COM
 ''' clients.
 ''' </summary>
-<ClassInterface(ClassInterfaceType.AutoDual)> _
+<Serializable(), ClassInterface(ClassInterfaceType.AutoDual)> _
 Public Class VendaDescontoImpostoInfo
     Inherits Info
 

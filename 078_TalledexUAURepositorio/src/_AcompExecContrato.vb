@@ -1049,7 +1049,6 @@ _CodGeral_aec_W = Nothing
     ''' the same names through these instance properties. Keep both lists in step when a column
     ''' is added or renamed.
     ''' </summary>
-    <System.Runtime.InteropServices.ClassInterfaceAttribute (System.Runtime.InteropServices.ClassInterfaceType.None)> _
     <ComClass()> _
     Public Class AcompExecContratoColumnNames
     

@@ -1032,7 +1032,6 @@ Public MustInherit Class _Alcada
 #End Region	
 
 #Region "ColumnNames (Alias)"
-		<ClassInterface(ClassInterfaceType.None)> _
 		<ComClass()> Public Class AlcadaColumnNames
 		
 			Public ReadOnly Property Empresa_alc() As String

@@ -424,7 +424,6 @@ Public MustInherit Class _ApuracaoPisCofinsPagamento
 #End Region	
 
 #Region "ColumnNamesCOM"	
-	<ClassInterface(ClassInterfaceType.None)> _
 	<ComClass()> Public Class ApuracaoPisCofinsPagamentoColumnNames
 
 	

@@ -476,7 +476,6 @@ Public MustInherit Class _ArquivoCategoriaGrupos
 	#End Region	
 
 	#Region "ColumnNamesCOM"
-	<System.Runtime.InteropServices.ClassInterface(System.Runtime.InteropServices.ClassInterfaceType.None)> _
 	<ComClass()> Public Class ArquivoCategoriaGruposColumnNames
 	
 		Public ReadOnly Property Num_acg As String

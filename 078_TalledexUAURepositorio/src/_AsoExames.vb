@@ -239,29 +239,29 @@ Public MustInherit Class _AsoExames
 #End Region
 
 #Region "Properties"
-    Public Overridable Property NumCapRH_eAso() As [Integer]
+    Public Overridable Property NumCapRH_eAso() As Integer
         Get
             Return MyBase.GetInteger(MyBase.GetField(fields.NumCapRH_eAso, ColumnNames.NumCapRH_eAso))
         End Get
-        Set(ByVal Value As [Integer])
+        Set(ByVal Value As Integer)
             MyBase.SetInteger(MyBase.GetField(fields.NumCapRH_eAso, ColumnNames.NumCapRH_eAso), Value)
         End Set
     End Property
 
-    Public Overridable Property NumAso_eAso() As [Integer]
+    Public Overridable Property NumAso_eAso() As Integer
         Get
             Return MyBase.GetInteger(MyBase.GetField(fields.NumAso_eAso, ColumnNames.NumAso_eAso))
         End Get
-        Set(ByVal Value As [Integer])
+        Set(ByVal Value As Integer)
             MyBase.SetInteger(MyBase.GetField(fields.NumAso_eAso, ColumnNames.NumAso_eAso), Value)
         End Set
     End Property
 
-    Public Overridable Property Numero_eAso() As [Integer]
+    Public Overridable Property Numero_eAso() As Integer
         Get
             Return MyBase.GetInteger(MyBase.GetField(fields.Numero_eAso, ColumnNames.Numero_eAso))
         End Get
-        Set(ByVal Value As [Integer])
+        Set(ByVal Value As Integer)
             MyBase.SetInteger(MyBase.GetField(fields.Numero_eAso, ColumnNames.Numero_eAso), Value)
         End Set
     End Property

@@ -1169,7 +1169,6 @@ End Class
 #End Region	
 
 ' Estrutura que mapeia para colunas
-   <ClassInterface(ClassInterfaceType.None)>
    <Microsoft.VisualBasic.ComClass()> Public Class AsoMonitBiologicaColumnNames
 	
 	Public ReadOnly Property NumAso_mbAso As String

@@ -706,7 +706,6 @@ Public MustInherit Class _CanalComunicacao
         Public Const AtInat_Ccm As String = "AtInat_Ccm"
     End Class
 
-    <ClassInterfaceAttribute(ClassInterfaceType.None)> _
     <ComClass()> _
     Public Class CanalComunicacaoColumnNames
         

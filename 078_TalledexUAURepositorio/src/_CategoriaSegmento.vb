@@ -524,7 +524,6 @@ Public MustInherit Class _CategoriaSegmento
     ''' readable properties.
     ''' </summary>
     <Microsoft.VisualBasic.ComClass>
-    <System.Runtime.InteropServices.ClassInterface(System.Runtime.InteropServices.ClassInterfaceType.None)>
     Public Class CategoriaSegmentoColumnNames
 
         Public ReadOnly Property Num_seg() As String

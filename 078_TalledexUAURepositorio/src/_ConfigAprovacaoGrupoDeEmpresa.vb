@@ -88,10 +88,9 @@ Public MustInherit Class _ConfigAprovacaoGrupoDeEmpresa
 		Private jc As ConfigAprovacaoGrupoDeEmpresaColumnNames
 	
 		''' <summary>
-		''' With ClassInterfaceType.None, COM clients see only the interface that ComClass generates
+		''' COM clients see the interface that ComClass generates
 		''' for the read-only name properties.
 		''' </summary>
-		<System.Runtime.InteropServices.ClassInterface(System.Runtime.InteropServices.ClassInterfaceType.None)> _
 		<Microsoft.VisualBasic.ComClass()> Public Class ConfigAprovacaoGrupoDeEmpresaColumnNames
 	
 		Public ReadOnly Property CodGrpEmp_caep() As String

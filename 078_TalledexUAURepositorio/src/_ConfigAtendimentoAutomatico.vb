@@ -1183,8 +1183,7 @@ Public MustInherit Class [_ConfigAtendimentoAutomatico]
 	''' This is the COM-visible mirror of ColumnNames, which is hidden from COM. A column added
 	''' to ColumnNames needs a matching property here.
 	''' </summary>
-	<ComClass(), _
-	  ClassInterface(ClassInterfaceType.None)> _
+	<ComClass()> _
 	Public Class [ConfigAtendimentoAutomaticoColumnNames]
 		
 		Public ReadOnly Property [NumAcao_caa]() As String

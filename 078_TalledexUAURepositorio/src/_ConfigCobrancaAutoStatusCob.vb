@@ -652,8 +652,7 @@ End class
 	''' This is the COM-visible counterpart of ColumnNames, returned by ColumnNamesCOM. Its values
 	''' must stay equal to the constants in ColumnNames.
 	''' </summary>
-	<Microsoft.VisualBasic.ComClass(), _
-        ClassInterface(ClassInterfaceType.None)> _
+	<Microsoft.VisualBasic.ComClass()> _
         Public Class ConfigCobrancaAutoStatusCobColumnNames
 
             Public ReadOnly Property NumCca_ccasc As String

@@ -597,7 +597,6 @@ Public MustInherit Class _ConfigCobrancaAutoTipoParcGrupo
 #End Region
 
 #Region "Column Names COM"
-	<System.Runtime.InteropServices.ClassInterfaceAttribute(System.Runtime.InteropServices.ClassInterfaceType.None)> _
 	<ComClass()> _
 	Public Class ConfigCobrancaAutoTipoParcGrupoColumnNames
 

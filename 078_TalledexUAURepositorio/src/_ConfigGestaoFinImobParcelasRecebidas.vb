@@ -485,8 +485,7 @@ Public MustInherit Class _ConfigGestaoFinImobParcelasRecebidas
     ''' Mirrors ColumnNames as instance properties for COM callers, since the constants in
     ''' ColumnNames are not exposed to COM. Keep the two lists in step.
     ''' </summary>
-    <Microsoft.VisualBasic.ComClass, _
-    System.Runtime.InteropServices.ClassInterface(System.Runtime.InteropServices.ClassInterfaceType.None)> _
+    <Microsoft.VisualBasic.ComClass> _
     Public Class ConfigGestaoFinImobParcelasRecebidasColumnNames
         Public ReadOnly Property Empresa_cgpr As String
             Get

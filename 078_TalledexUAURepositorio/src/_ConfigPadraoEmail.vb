@@ -1255,7 +1255,7 @@ Public MustInherit Class _ConfigPadraoEmail
             ''' </summary>
             Public ReadOnly Property Num_cpe() As WhereParameter
                 Get
-                    Dim where As WhereParameter = New WhereParameter(ColumnNames.Num_cpe, Parameters.Num_cpe, WhereParameter.Operand.op_Equal)
+                    Dim where As WhereParameter = New WhereParameter(ColumnNames.Num_cpe, Parameters.Num_cpe, WhereParameter.Operand.Equal)
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
                     Return where
                 End Get
@@ -1263,7 +1263,7 @@ Public MustInherit Class _ConfigPadraoEmail
         
             Public ReadOnly Property AssuntoPadrao_cpe() As WhereParameter
                 Get
-                    Dim where As WhereParameter = New WhereParameter(ColumnNames.AssuntoPadrao_cpe, Parameters.AssuntoPadrao_cpe, WhereParameter.Operand.op_Equal)
+                    Dim where As WhereParameter = New WhereParameter(ColumnNames.AssuntoPadrao_cpe, Parameters.AssuntoPadrao_cpe, WhereParameter.Operand.Equal)
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
                     Return where
                 End Get
@@ -1271,7 +1271,7 @@ Public MustInherit Class _ConfigPadraoEmail
         
             Public ReadOnly Property CorpoEmailPadrao_cpe() As WhereParameter
                 Get
-                    Dim where As WhereParameter = New WhereParameter(ColumnNames.CorpoEmailPadrao_cpe, Parameters.CorpoEmailPadrao_cpe, WhereParameter.Operand.op_Equal)
+                    Dim where As WhereParameter = New WhereParameter(ColumnNames.CorpoEmailPadrao_cpe, Parameters.CorpoEmailPadrao_cpe, WhereParameter.Operand.Equal)
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
                     Return where
                 End Get
@@ -1279,7 +1279,7 @@ Public MustInherit Class _ConfigPadraoEmail
         
             Public ReadOnly Property UsrAlt_cpe() As WhereParameter
                 Get
-                    Dim where As WhereParameter = New WhereParameter(ColumnNames.UsrAlt_cpe, Parameters.UsrAlt_cpe, WhereParameter.Operand.op_Equal)
+                    Dim where As WhereParameter = New WhereParameter(ColumnNames.UsrAlt_cpe, Parameters.UsrAlt_cpe, WhereParameter.Operand.Equal)
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
                     Return where
                 End Get
@@ -1287,7 +1287,7 @@ Public MustInherit Class _ConfigPadraoEmail
         
             Public ReadOnly Property UsrCad_cpe() As WhereParameter
                 Get
-                    Dim where As WhereParameter = New WhereParameter(ColumnNames.UsrCad_cpe, Parameters.UsrCad_cpe, WhereParameter.Operand.op_Equal)
+                    Dim where As WhereParameter = New WhereParameter(ColumnNames.UsrCad_cpe, Parameters.UsrCad_cpe, WhereParameter.Operand.Equal)
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
                     Return where
                 End Get
@@ -1295,7 +1295,7 @@ Public MustInherit Class _ConfigPadraoEmail
         
             Public ReadOnly Property Empresa_cpe() As WhereParameter
                 Get
-                    Dim where As WhereParameter = New WhereParameter(ColumnNames.Empresa_cpe, Parameters.Empresa_cpe, WhereParameter.Operand.op_Equal)
+                    Dim where As WhereParameter = New WhereParameter(ColumnNames.Empresa_cpe, Parameters.Empresa_cpe, WhereParameter.Operand.Equal)
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
                     Return where
                 End Get
@@ -1303,7 +1303,7 @@ Public MustInherit Class _ConfigPadraoEmail
         
             Public ReadOnly Property Obra_cpe() As WhereParameter
                 Get
-                    Dim where As WhereParameter = New WhereParameter(ColumnNames.Obra_cpe, Parameters.Obra_cpe, WhereParameter.Operand.op_Equal)
+                    Dim where As WhereParameter = New WhereParameter(ColumnNames.Obra_cpe, Parameters.Obra_cpe, WhereParameter.Operand.Equal)
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
                     Return where
                 End Get
@@ -1311,7 +1311,7 @@ Public MustInherit Class _ConfigPadraoEmail
         
             Public ReadOnly Property Principal_cpe() As WhereParameter
                 Get
-                    Dim where As WhereParameter = New WhereParameter(ColumnNames.Principal_cpe, Parameters.Principal_cpe, WhereParameter.Operand.op_Equal)
+                    Dim where As WhereParameter = New WhereParameter(ColumnNames.Principal_cpe, Parameters.Principal_cpe, WhereParameter.Operand.Equal)
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
                     Return where
                 End Get
@@ -1319,7 +1319,7 @@ Public MustInherit Class _ConfigPadraoEmail
         
             Public ReadOnly Property TipoEmail_cpe() As WhereParameter
                 Get
-                    Dim where As WhereParameter = New WhereParameter(ColumnNames.TipoEmail_cpe, Parameters.TipoEmail_cpe, WhereParameter.Operand.op_Equal)
+                    Dim where As WhereParameter = New WhereParameter(ColumnNames.TipoEmail_cpe, Parameters.TipoEmail_cpe, WhereParameter.Operand.Equal)
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
                     Return where
                 End Get
@@ -1327,7 +1327,7 @@ Public MustInherit Class _ConfigPadraoEmail
         
             Public ReadOnly Property Descr_cpe() As WhereParameter
                 Get
-                    Dim where As WhereParameter = New WhereParameter(ColumnNames.Descr_cpe, Parameters.Descr_cpe, WhereParameter.Operand.op_Equal)
+                    Dim where As WhereParameter = New WhereParameter(ColumnNames.Descr_cpe, Parameters.Descr_cpe, WhereParameter.Operand.Equal)
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
                     Return where
                 End Get
@@ -1335,7 +1335,7 @@ Public MustInherit Class _ConfigPadraoEmail
         
             Public ReadOnly Property DataCad_cpe() As WhereParameter
                 Get
-                    Dim where As WhereParameter = New WhereParameter(ColumnNames.DataCad_cpe, Parameters.DataCad_cpe, WhereParameter.Operand.op_Equal)
+                    Dim where As WhereParameter = New WhereParameter(ColumnNames.DataCad_cpe, Parameters.DataCad_cpe, WhereParameter.Operand.Equal)
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
                     Return where
                 End Get
@@ -1343,7 +1343,7 @@ Public MustInherit Class _ConfigPadraoEmail
         
             Public ReadOnly Property DataAlt_cpe() As WhereParameter
                 Get
-                    Dim where As WhereParameter = New WhereParameter(ColumnNames.DataAlt_cpe, Parameters.DataAlt_cpe, WhereParameter.Operand.op_Equal)
+                    Dim where As WhereParameter = New WhereParameter(ColumnNames.DataAlt_cpe, Parameters.DataAlt_cpe, WhereParameter.Operand.Equal)
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
                     Return where
                 End Get
@@ -1351,7 +1351,7 @@ Public MustInherit Class _ConfigPadraoEmail
         
             Public ReadOnly Property EmailRemetenteCorp_cpe() As WhereParameter
                 Get
-                    Dim where As WhereParameter = New WhereParameter(ColumnNames.EmailRemetenteCorp_cpe, Parameters.EmailRemetenteCorp_cpe, WhereParameter.Operand.op_Equal)
+                    Dim where As WhereParameter = New WhereParameter(ColumnNames.EmailRemetenteCorp_cpe, Parameters.EmailRemetenteCorp_cpe, WhereParameter.Operand.Equal)
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
                     Return where
                 End Get
@@ -1359,7 +1359,7 @@ Public MustInherit Class _ConfigPadraoEmail
         
             Public ReadOnly Property EmailCco_cpe() As WhereParameter
                 Get
-                    Dim where As WhereParameter = New WhereParameter(ColumnNames.EmailCco_cpe, Parameters.EmailCco_cpe, WhereParameter.Operand.op_Equal)
+                    Dim where As WhereParameter = New WhereParameter(ColumnNames.EmailCco_cpe, Parameters.EmailCco_cpe, WhereParameter.Operand.Equal)
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
                     Return where
                 End Get
@@ -1367,7 +1367,7 @@ Public MustInherit Class _ConfigPadraoEmail
         
             Public ReadOnly Property EmailCc_cpe() As WhereParameter
                 Get
-                    Dim where As WhereParameter = New WhereParameter(ColumnNames.EmailCc_cpe, Parameters.EmailCc_cpe, WhereParameter.Operand.op_Equal)
+                    Dim where As WhereParameter = New WhereParameter(ColumnNames.EmailCc_cpe, Parameters.EmailCc_cpe, WhereParameter.Operand.Equal)
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
                     Return where
                 End Get
@@ -1961,7 +1961,7 @@ Public MustInherit Class _ConfigPadraoEmail
                         ' The last argument names this table, so the condition compares
                         ' against a ConfigPadraoEmail column. The operand defaults to
                         ' equality.
-                        Dim where As JoinCondition = New JoinCondition(ColumnNames.Num_cpe, Parameters.Num_cpe, "", WhereParameter.Operand.op_Equal, False, Nothing, "ConfigPadraoEmail")
+                        Dim where As JoinCondition = New JoinCondition(ColumnNames.Num_cpe, Parameters.Num_cpe, "", WhereParameter.Operand.Equal, False, Nothing, "ConfigPadraoEmail")
                         Me._clause.AddJoinCondition(where)
                         Return where
                     End If
@@ -1973,7 +1973,7 @@ Public MustInherit Class _ConfigPadraoEmail
                     If Me._clause.JoinConditions.ContainsKey("AssuntoPadrao_cpe") Then
                         Return Me._clause.JoinConditions.Item("AssuntoPadrao_cpe")  
                     Else
-                        Dim where As JoinCondition = New JoinCondition(ColumnNames.AssuntoPadrao_cpe, Parameters.AssuntoPadrao_cpe, "", WhereParameter.Operand.op_Equal, False, Nothing, "ConfigPadraoEmail")
+                        Dim where As JoinCondition = New JoinCondition(ColumnNames.AssuntoPadrao_cpe, Parameters.AssuntoPadrao_cpe, "", WhereParameter.Operand.Equal, False, Nothing, "ConfigPadraoEmail")
                         Me._clause.AddJoinCondition(where)
                         Return where
                     End If
@@ -1985,7 +1985,7 @@ Public MustInherit Class _ConfigPadraoEmail
                     If Me._clause.JoinConditions.ContainsKey("CorpoEmailPadrao_cpe") Then
                         Return Me._clause.JoinConditions.Item("CorpoEmailPadrao_cpe")  
                     Else
-                        Dim where As JoinCondition = New JoinCondition(ColumnNames.CorpoEmailPadrao_cpe, Parameters.CorpoEmailPadrao_cpe, "", WhereParameter.Operand.op_Equal, False, Nothing, "ConfigPadraoEmail")
+                        Dim where As JoinCondition = New JoinCondition(ColumnNames.CorpoEmailPadrao_cpe, Parameters.CorpoEmailPadrao_cpe, "", WhereParameter.Operand.Equal, False, Nothing, "ConfigPadraoEmail")
                         Me._clause.AddJoinCondition(where)
                         Return where
                     End If
@@ -1997,7 +1997,7 @@ Public MustInherit Class _ConfigPadraoEmail
                     If Me._clause.JoinConditions.ContainsKey("UsrAlt_cpe") Then
                         Return Me._clause.JoinConditions.Item("UsrAlt_cpe")  
                     Else
-                        Dim where As JoinCondition = New JoinCondition(ColumnNames.UsrAlt_cpe, Parameters.UsrAlt_cpe, "", WhereParameter.Operand.op_Equal, False, Nothing, "ConfigPadraoEmail")
+                        Dim where As JoinCondition = New JoinCondition(ColumnNames.UsrAlt_cpe, Parameters.UsrAlt_cpe, "", WhereParameter.Operand.Equal, False, Nothing, "ConfigPadraoEmail")
                         Me._clause.AddJoinCondition(where)
                         Return where
                     End If
@@ -2009,7 +2009,7 @@ Public MustInherit Class _ConfigPadraoEmail
                     If Me._clause.JoinConditions.ContainsKey("UsrCad_cpe") Then
                         Return Me._clause.JoinConditions.Item("UsrCad_cpe")  
                     Else
-                        Dim where As JoinCondition = New JoinCondition(ColumnNames.UsrCad_cpe, Parameters.UsrCad_cpe, "", WhereParameter.Operand.op_Equal, False, Nothing, "ConfigPadraoEmail")
+                        Dim where As JoinCondition = New JoinCondition(ColumnNames.UsrCad_cpe, Parameters.UsrCad_cpe, "", WhereParameter.Operand.Equal, False, Nothing, "ConfigPadraoEmail")
                         Me._clause.AddJoinCondition(where)
                         Return where
                     End If
@@ -2021,7 +2021,7 @@ Public MustInherit Class _ConfigPadraoEmail
                     If Me._clause.JoinConditions.ContainsKey("Empresa_cpe") Then
                         Return Me._clause.JoinConditions.Item("Empresa_cpe")  
                     Else
-                        Dim where As JoinCondition = New JoinCondition(ColumnNames.Empresa_cpe, Parameters.Empresa_cpe, "", WhereParameter.Operand.op_Equal, False, Nothing, "ConfigPadraoEmail")
+                        Dim where As JoinCondition = New JoinCondition(ColumnNames.Empresa_cpe, Parameters.Empresa_cpe, "", WhereParameter.Operand.Equal, False, Nothing, "ConfigPadraoEmail")
                         Me._clause.AddJoinCondition(where)
                         Return where
                     End If
@@ -2033,7 +2033,7 @@ Public MustInherit Class _ConfigPadraoEmail
                     If Me._clause.JoinConditions.ContainsKey("Obra_cpe") Then
                         Return Me._clause.JoinConditions.Item("Obra_cpe")  
                     Else
-                        Dim where As JoinCondition = New JoinCondition(ColumnNames.Obra_cpe, Parameters.Obra_cpe, "", WhereParameter.Operand.op_Equal, False, Nothing, "ConfigPadraoEmail")
+                        Dim where As JoinCondition = New JoinCondition(ColumnNames.Obra_cpe, Parameters.Obra_cpe, "", WhereParameter.Operand.Equal, False, Nothing, "ConfigPadraoEmail")
                         Me._clause.AddJoinCondition(where)
                         Return where
                     End If
@@ -2045,7 +2045,7 @@ Public MustInherit Class _ConfigPadraoEmail
                     If Me._clause.JoinConditions.ContainsKey("Principal_cpe") Then
                         Return Me._clause.JoinConditions.Item("Principal_cpe")  
                     Else
-                        Dim where As JoinCondition = New JoinCondition(ColumnNames.Principal_cpe, Parameters.Principal_cpe, "", WhereParameter.Operand.op_Equal, False, Nothing, "ConfigPadraoEmail")
+                        Dim where As JoinCondition = New JoinCondition(ColumnNames.Principal_cpe, Parameters.Principal_cpe, "", WhereParameter.Operand.Equal, False, Nothing, "ConfigPadraoEmail")
                         Me._clause.AddJoinCondition(where)
                         Return where
                     End If
@@ -2057,7 +2057,7 @@ Public MustInherit Class _ConfigPadraoEmail
                     If Me._clause.JoinConditions.ContainsKey("TipoEmail_cpe") Then
                         Return Me._clause.JoinConditions.Item("TipoEmail_cpe")  
                     Else
-                        Dim where As JoinCondition = New JoinCondition(ColumnNames.TipoEmail_cpe, Parameters.TipoEmail_cpe, "", WhereParameter.Operand.op_Equal, False, Nothing, "ConfigPadraoEmail")
+                        Dim where As JoinCondition = New JoinCondition(ColumnNames.TipoEmail_cpe, Parameters.TipoEmail_cpe, "", WhereParameter.Operand.Equal, False, Nothing, "ConfigPadraoEmail")
                         Me._clause.AddJoinCondition(where)
                         Return where
                     End If
@@ -2069,7 +2069,7 @@ Public MustInherit Class _ConfigPadraoEmail
                     If Me._clause.JoinConditions.ContainsKey("Descr_cpe") Then
                         Return Me._clause.JoinConditions.Item("Descr_cpe")  
                     Else
-                        Dim where As JoinCondition = New JoinCondition(ColumnNames.Descr_cpe, Parameters.Descr_cpe, "", WhereParameter.Operand.op_Equal, False, Nothing, "ConfigPadraoEmail")
+                        Dim where As JoinCondition = New JoinCondition(ColumnNames.Descr_cpe, Parameters.Descr_cpe, "", WhereParameter.Operand.Equal, False, Nothing, "ConfigPadraoEmail")
                         Me._clause.AddJoinCondition(where)
                         Return where
                     End If
@@ -2081,7 +2081,7 @@ Public MustInherit Class _ConfigPadraoEmail
                     If Me._clause.JoinConditions.ContainsKey("DataCad_cpe") Then
                         Return Me._clause.JoinConditions.Item("DataCad_cpe")  
                     Else
-                        Dim where As JoinCondition = New JoinCondition(ColumnNames.DataCad_cpe, Parameters.DataCad_cpe, "", WhereParameter.Operand.op_Equal, False, Nothing, "ConfigPadraoEmail")
+                        Dim where As JoinCondition = New JoinCondition(ColumnNames.DataCad_cpe, Parameters.DataCad_cpe, "", WhereParameter.Operand.Equal, False, Nothing, "ConfigPadraoEmail")
                         Me._clause.AddJoinCondition(where)
                         Return where
                     End If
@@ -2093,7 +2093,7 @@ Public MustInherit Class _ConfigPadraoEmail
                     If Me._clause.JoinConditions.ContainsKey("DataAlt_cpe") Then
                         Return Me._clause.JoinConditions.Item("DataAlt_cpe")  
                     Else
-                        Dim where As JoinCondition = New JoinCondition(ColumnNames.DataAlt_cpe, Parameters.DataAlt_cpe, "", WhereParameter.Operand.op_Equal, False, Nothing, "ConfigPadraoEmail")
+                        Dim where As JoinCondition = New JoinCondition(ColumnNames.DataAlt_cpe, Parameters.DataAlt_cpe, "", WhereParameter.Operand.Equal, False, Nothing, "ConfigPadraoEmail")
                         Me._clause.AddJoinCondition(where)
                         Return where
                     End If
@@ -2105,7 +2105,7 @@ Public MustInherit Class _ConfigPadraoEmail
                     If Me._clause.JoinConditions.ContainsKey("EmailRemetenteCorp_cpe") Then
                         Return Me._clause.JoinConditions.Item("EmailRemetenteCorp_cpe")  
                     Else
-                        Dim where As JoinCondition = New JoinCondition(ColumnNames.EmailRemetenteCorp_cpe, Parameters.EmailRemetenteCorp_cpe, "", WhereParameter.Operand.op_Equal, False, Nothing, "ConfigPadraoEmail")
+                        Dim where As JoinCondition = New JoinCondition(ColumnNames.EmailRemetenteCorp_cpe, Parameters.EmailRemetenteCorp_cpe, "", WhereParameter.Operand.Equal, False, Nothing, "ConfigPadraoEmail")
                         Me._clause.AddJoinCondition(where)
                         Return where
                     End If
@@ -2117,7 +2117,7 @@ Public MustInherit Class _ConfigPadraoEmail
                     If Me._clause.JoinConditions.ContainsKey("EmailCco_cpe") Then
                         Return Me._clause.JoinConditions.Item("EmailCco_cpe")  
                     Else
-                        Dim where As JoinCondition = New JoinCondition(ColumnNames.EmailCco_cpe, Parameters.EmailCco_cpe, "", WhereParameter.Operand.op_Equal, False, Nothing, "ConfigPadraoEmail")
+                        Dim where As JoinCondition = New JoinCondition(ColumnNames.EmailCco_cpe, Parameters.EmailCco_cpe, "", WhereParameter.Operand.Equal, False, Nothing, "ConfigPadraoEmail")
                         Me._clause.AddJoinCondition(where)
                         Return where
                     End If
@@ -2129,7 +2129,7 @@ Public MustInherit Class _ConfigPadraoEmail
                     If Me._clause.JoinConditions.ContainsKey("EmailCc_cpe") Then
                         Return Me._clause.JoinConditions.Item("EmailCc_cpe")  
                     Else
-                        Dim where As JoinCondition = New JoinCondition(ColumnNames.EmailCc_cpe, Parameters.EmailCc_cpe, "", WhereParameter.Operand.op_Equal, False, Nothing, "ConfigPadraoEmail")
+                        Dim where As JoinCondition = New JoinCondition(ColumnNames.EmailCc_cpe, Parameters.EmailCc_cpe, "", WhereParameter.Operand.Equal, False, Nothing, "ConfigPadraoEmail")
                         Me._clause.AddJoinCondition(where)
                         Return where
                     End If
@@ -2180,7 +2180,7 @@ Public MustInherit Class _ConfigPadraoEmail
             If Me._joinparameter.JoinConditions.ContainsKey(tempColumnJoin) Then
                 where = Me._joinparameter.JoinConditions.Item(tempColumnJoin)
             Else                      
-                where = New JoinCondition(tempColumnJoin, ColumnParameter, "", WhereParameter.Operand.op_Equal, False, Nothing, Nothing)
+                where = New JoinCondition(tempColumnJoin, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
                 Me._joinparameter.AddJoinCondition(where)  
             End If
         

@@ -1321,7 +1321,6 @@ Dim strColuna As String = ""
     ''' ColumnNamesCOM hands out one cached instance of it.
     ''' </summary>
     <Microsoft.VisualBasic.ComClass>
-    <System.Runtime.InteropServices.ClassInterface(System.Runtime.InteropServices.ClassInterfaceType.None)>
     Public Class ConfiguracaoEmailColumnNames
 
         Public Sub New()

@@ -1883,7 +1883,6 @@ Public MustInherit Class _ContratoEspecialSocioEmpresa
     ''' callers, since ColumnNames is hidden from COM. Keep both lists identical when a column
     ''' is added or renamed.
     ''' </summary>
-    <System.Runtime.InteropServices.ClassInterface(System.Runtime.InteropServices.ClassInterfaceType.None)>
     <Microsoft.VisualBasic.ComClass()> Public Class ContratoEspecialSocioEmpresaColumnNames
 
 

@@ -753,8 +753,7 @@ Public MustInherit Class _EventoREINFApuracaoCPRBDetalhe
 	''' This is the only nested class exposed to COM. The others are marked ComVisible(False), so
 	''' COM callers read column names through it.
 	''' </summary>
-	<System.Runtime.InteropServices.ClassInterface(System.Runtime.InteropServices.ClassInterfaceType.None),
-     Microsoft.VisualBasic.ComClass()>
+	<Microsoft.VisualBasic.ComClass()>
     Public Class EventoREINFApuracaoCPRBDetalheColumnNames		
     
 		Public ReadOnly Property NumEvento_evapd As String

@@ -215,7 +215,6 @@ Public MustInherit Class _FVSUnidadeEstrutura
 		''' Exposes the same column names to COM as read-only properties, since constants are not
 		''' part of a COM class interface. Each value must match its constant in ColumnNames.
 		''' </summary>
-		<System.Runtime.InteropServices.ClassInterfaceAttribute(System.Runtime.InteropServices.ClassInterfaceType.None)> _
 		<Microsoft.VisualBasic.ComClass()> Public Class FVSUnidadeEstruturaColumnNames
 		
             Public ReadOnly Property Empresa_FvsUnEst() As String

@@ -467,7 +467,7 @@ Public MustInherit Class _GestaoFinImobParcelaCriadaEmAberto
             Public ReadOnly Property ID_gfea() As WhereParameter
                 Get
 
-                    Dim where As WhereParameter = New WhereParameter("ID_gfea", Parameters.ID_gfea, WhereParameter.Operand.CF_Igual)
+                    Dim where As WhereParameter = New WhereParameter("ID_gfea", Parameters.ID_gfea, WhereParameter.Operand.Equal)
 
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
                     Return where
@@ -480,7 +480,7 @@ Public MustInherit Class _GestaoFinImobParcelaCriadaEmAberto
             Public ReadOnly Property IDParcelaCriada_gfea() As WhereParameter
                 Get
 
-                    Dim where As WhereParameter = New WhereParameter("IDParcelaCriada_gfea", Parameters.IDParcelaCriada_gfea, WhereParameter.Operand.CF_Igual)
+                    Dim where As WhereParameter = New WhereParameter("IDParcelaCriada_gfea", Parameters.IDParcelaCriada_gfea, WhereParameter.Operand.Equal)
 
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
                     Return where
@@ -493,7 +493,7 @@ Public MustInherit Class _GestaoFinImobParcelaCriadaEmAberto
             Public ReadOnly Property Empresa_gfea() As WhereParameter
                 Get
 
-                    Dim where As WhereParameter = New WhereParameter("Empresa_gfea", Parameters.Empresa_gfea, WhereParameter.Operand.CF_Igual)
+                    Dim where As WhereParameter = New WhereParameter("Empresa_gfea", Parameters.Empresa_gfea, WhereParameter.Operand.Equal)
 
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
                     Return where
@@ -506,7 +506,7 @@ Public MustInherit Class _GestaoFinImobParcelaCriadaEmAberto
             Public ReadOnly Property Obra_gfea() As WhereParameter
                 Get
 
-                    Dim where As WhereParameter = New WhereParameter("Obra_gfea", Parameters.Obra_gfea, WhereParameter.Operand.CF_Igual)
+                    Dim where As WhereParameter = New WhereParameter("Obra_gfea", Parameters.Obra_gfea, WhereParameter.Operand.Equal)
 
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
                     Return where
@@ -519,7 +519,7 @@ Public MustInherit Class _GestaoFinImobParcelaCriadaEmAberto
             Public ReadOnly Property NumVen_gfea() As WhereParameter
                 Get
 
-                    Dim where As WhereParameter = New WhereParameter("NumVen_gfea", Parameters.NumVen_gfea, WhereParameter.Operand.CF_Igual)
+                    Dim where As WhereParameter = New WhereParameter("NumVen_gfea", Parameters.NumVen_gfea, WhereParameter.Operand.Equal)
 
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
                     Return where
@@ -532,7 +532,7 @@ Public MustInherit Class _GestaoFinImobParcelaCriadaEmAberto
             Public ReadOnly Property TipoPar_gfea() As WhereParameter
                 Get
 
-                    Dim where As WhereParameter = New WhereParameter("TipoPar_gfea", Parameters.TipoPar_gfea, WhereParameter.Operand.CF_Igual)
+                    Dim where As WhereParameter = New WhereParameter("TipoPar_gfea", Parameters.TipoPar_gfea, WhereParameter.Operand.Equal)
 
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
                     Return where
@@ -545,7 +545,7 @@ Public MustInherit Class _GestaoFinImobParcelaCriadaEmAberto
             Public ReadOnly Property NumParc_gfea() As WhereParameter
                 Get
 
-                    Dim where As WhereParameter = New WhereParameter("NumParc_gfea", Parameters.NumParc_gfea, WhereParameter.Operand.CF_Igual)
+                    Dim where As WhereParameter = New WhereParameter("NumParc_gfea", Parameters.NumParc_gfea, WhereParameter.Operand.Equal)
 
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
                     Return where
@@ -558,7 +558,7 @@ Public MustInherit Class _GestaoFinImobParcelaCriadaEmAberto
             Public ReadOnly Property NumParcGer_gfea() As WhereParameter
                 Get
 
-                    Dim where As WhereParameter = New WhereParameter("NumParcGer_gfea", Parameters.NumParcGer_gfea, WhereParameter.Operand.CF_Igual)
+                    Dim where As WhereParameter = New WhereParameter("NumParcGer_gfea", Parameters.NumParcGer_gfea, WhereParameter.Operand.Equal)
 
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
                     Return where
@@ -571,7 +571,7 @@ Public MustInherit Class _GestaoFinImobParcelaCriadaEmAberto
             Public ReadOnly Property ValorReajustado_gfea() As WhereParameter
                 Get
 
-                    Dim where As WhereParameter = New WhereParameter("ValorReajustado_gfea", Parameters.ValorReajustado_gfea, WhereParameter.Operand.CF_Igual)
+                    Dim where As WhereParameter = New WhereParameter("ValorReajustado_gfea", Parameters.ValorReajustado_gfea, WhereParameter.Operand.Equal)
 
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
                     Return where
@@ -584,7 +584,7 @@ Public MustInherit Class _GestaoFinImobParcelaCriadaEmAberto
             Public ReadOnly Property ValorPrincipal_gfea() As WhereParameter
                 Get
 
-                    Dim where As WhereParameter = New WhereParameter("ValorPrincipal_gfea", Parameters.ValorPrincipal_gfea, WhereParameter.Operand.CF_Igual)
+                    Dim where As WhereParameter = New WhereParameter("ValorPrincipal_gfea", Parameters.ValorPrincipal_gfea, WhereParameter.Operand.Equal)
 
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
                     Return where
@@ -597,7 +597,7 @@ Public MustInherit Class _GestaoFinImobParcelaCriadaEmAberto
             Public ReadOnly Property ValorJuros_gfea() As WhereParameter
                 Get
 
-                    Dim where As WhereParameter = New WhereParameter("ValorJuros_gfea", Parameters.ValorJuros_gfea, WhereParameter.Operand.CF_Igual)
+                    Dim where As WhereParameter = New WhereParameter("ValorJuros_gfea", Parameters.ValorJuros_gfea, WhereParameter.Operand.Equal)
 
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
                     Return where
@@ -610,7 +610,7 @@ Public MustInherit Class _GestaoFinImobParcelaCriadaEmAberto
             Public ReadOnly Property ValorCorrecao_gfea() As WhereParameter
                 Get
 
-                    Dim where As WhereParameter = New WhereParameter("ValorCorrecao_gfea", Parameters.ValorCorrecao_gfea, WhereParameter.Operand.CF_Igual)
+                    Dim where As WhereParameter = New WhereParameter("ValorCorrecao_gfea", Parameters.ValorCorrecao_gfea, WhereParameter.Operand.Equal)
 
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
                     Return where
@@ -623,7 +623,7 @@ Public MustInherit Class _GestaoFinImobParcelaCriadaEmAberto
             Public ReadOnly Property DataCalculo_gfea() As WhereParameter
                 Get
 
-                    Dim where As WhereParameter = New WhereParameter("DataCalculo_gfea", Parameters.DataCalculo_gfea, WhereParameter.Operand.CF_Igual)
+                    Dim where As WhereParameter = New WhereParameter("DataCalculo_gfea", Parameters.DataCalculo_gfea, WhereParameter.Operand.Equal)
 
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
                     Return where
@@ -636,7 +636,7 @@ Public MustInherit Class _GestaoFinImobParcelaCriadaEmAberto
             Public ReadOnly Property Vencimento_gfea() As WhereParameter
                 Get
 
-                    Dim where As WhereParameter = New WhereParameter("Vencimento_gfea", Parameters.Vencimento_gfea, WhereParameter.Operand.CF_Igual)
+                    Dim where As WhereParameter = New WhereParameter("Vencimento_gfea", Parameters.Vencimento_gfea, WhereParameter.Operand.Equal)
 
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
                     Return where
@@ -1856,7 +1856,7 @@ Public MustInherit Class _GestaoFinImobParcelaCriadaEmAberto
             If _joinparameter.JoinConditions.ContainsKey(columnName) Then
                 joinCondition = _joinparameter.JoinConditions(columnName)
             Else
-                joinCondition = New JoinCondition(columnName, ColumnParameter, "", WhereParameter.Operand.CF_Igual, False, Nothing, Nothing)
+                joinCondition = New JoinCondition(columnName, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
                 _joinparameter.AddJoinCondition(joinCondition)
             End If
 
@@ -1882,7 +1882,7 @@ Public MustInherit Class _GestaoFinImobParcelaCriadaEmAberto
                     If _clause.JoinConditions.ContainsKey("ID_gfea") Then
                         where = _clause.JoinConditions("ID_gfea")
                     Else
-                        where = New JoinCondition("ID_gfea", Parameters.ID_gfea, "", WhereParameter.Operand.CF_Igual, False, Nothing, "GestaoFinImobParcelaCriadaEmAberto")
+                        where = New JoinCondition("ID_gfea", Parameters.ID_gfea, "", WhereParameter.Operand.Equal, False, Nothing, "GestaoFinImobParcelaCriadaEmAberto")
                         _clause.AddJoinCondition(where)
                     End If
 
@@ -1897,7 +1897,7 @@ Public MustInherit Class _GestaoFinImobParcelaCriadaEmAberto
                     If _clause.JoinConditions.ContainsKey("IDParcelaCriada_gfea") Then
                         where = _clause.JoinConditions("IDParcelaCriada_gfea")
                     Else
-                        where = New JoinCondition("IDParcelaCriada_gfea", Parameters.IDParcelaCriada_gfea, "", WhereParameter.Operand.CF_Igual, False, Nothing, "GestaoFinImobParcelaCriadaEmAberto")
+                        where = New JoinCondition("IDParcelaCriada_gfea", Parameters.IDParcelaCriada_gfea, "", WhereParameter.Operand.Equal, False, Nothing, "GestaoFinImobParcelaCriadaEmAberto")
                         _clause.AddJoinCondition(where)
                     End If
 
@@ -1912,7 +1912,7 @@ Public MustInherit Class _GestaoFinImobParcelaCriadaEmAberto
                     If _clause.JoinConditions.ContainsKey("Empresa_gfea") Then
                         where = _clause.JoinConditions("Empresa_gfea")
                     Else
-                        where = New JoinCondition("Empresa_gfea", Parameters.Empresa_gfea, "", WhereParameter.Operand.CF_Igual, False, Nothing, "GestaoFinImobParcelaCriadaEmAberto")
+                        where = New JoinCondition("Empresa_gfea", Parameters.Empresa_gfea, "", WhereParameter.Operand.Equal, False, Nothing, "GestaoFinImobParcelaCriadaEmAberto")
                         _clause.AddJoinCondition(where)
                     End If
 
@@ -1927,7 +1927,7 @@ Public MustInherit Class _GestaoFinImobParcelaCriadaEmAberto
                     If _clause.JoinConditions.ContainsKey("Obra_gfea") Then
                         where = _clause.JoinConditions("Obra_gfea")
                     Else
-                        where = New JoinCondition("Obra_gfea", Parameters.Obra_gfea, "", WhereParameter.Operand.CF_Igual, False, Nothing, "GestaoFinImobParcelaCriadaEmAberto")
+                        where = New JoinCondition("Obra_gfea", Parameters.Obra_gfea, "", WhereParameter.Operand.Equal, False, Nothing, "GestaoFinImobParcelaCriadaEmAberto")
                         _clause.AddJoinCondition(where)
                     End If
 
@@ -1942,7 +1942,7 @@ Public MustInherit Class _GestaoFinImobParcelaCriadaEmAberto
                     If _clause.JoinConditions.ContainsKey("NumVen_gfea") Then
                         where = _clause.JoinConditions("NumVen_gfea")
                     Else
-                        where = New JoinCondition("NumVen_gfea", Parameters.NumVen_gfea, "", WhereParameter.Operand.CF_Igual, False, Nothing, "GestaoFinImobParcelaCriadaEmAberto")
+                        where = New JoinCondition("NumVen_gfea", Parameters.NumVen_gfea, "", WhereParameter.Operand.Equal, False, Nothing, "GestaoFinImobParcelaCriadaEmAberto")
                         _clause.AddJoinCondition(where)
                     End If
 
@@ -1957,7 +1957,7 @@ Public MustInherit Class _GestaoFinImobParcelaCriadaEmAberto
                     If _clause.JoinConditions.ContainsKey("TipoPar_gfea") Then
                         where = _clause.JoinConditions("TipoPar_gfea")
                     Else
-                        where = New JoinCondition("TipoPar_gfea", Parameters.TipoPar_gfea, "", WhereParameter.Operand.CF_Igual, False, Nothing, "GestaoFinImobParcelaCriadaEmAberto")
+                        where = New JoinCondition("TipoPar_gfea", Parameters.TipoPar_gfea, "", WhereParameter.Operand.Equal, False, Nothing, "GestaoFinImobParcelaCriadaEmAberto")
                         _clause.AddJoinCondition(where)
                     End If
 
@@ -1972,7 +1972,7 @@ Public MustInherit Class _GestaoFinImobParcelaCriadaEmAberto
                     If _clause.JoinConditions.ContainsKey("NumParc_gfea") Then
                         where = _clause.JoinConditions("NumParc_gfea")
                     Else
-                        where = New JoinCondition("NumParc_gfea", Parameters.NumParc_gfea, "", WhereParameter.Operand.CF_Igual, False, Nothing, "GestaoFinImobParcelaCriadaEmAberto")
+                        where = New JoinCondition("NumParc_gfea", Parameters.NumParc_gfea, "", WhereParameter.Operand.Equal, False, Nothing, "GestaoFinImobParcelaCriadaEmAberto")
                         _clause.AddJoinCondition(where)
                     End If
 
@@ -1987,7 +1987,7 @@ Public MustInherit Class _GestaoFinImobParcelaCriadaEmAberto
                     If _clause.JoinConditions.ContainsKey("NumParcGer_gfea") Then
                         where = _clause.JoinConditions("NumParcGer_gfea")
                     Else
-                        where = New JoinCondition("NumParcGer_gfea", Parameters.NumParcGer_gfea, "", WhereParameter.Operand.CF_Igual, False, Nothing, "GestaoFinImobParcelaCriadaEmAberto")
+                        where = New JoinCondition("NumParcGer_gfea", Parameters.NumParcGer_gfea, "", WhereParameter.Operand.Equal, False, Nothing, "GestaoFinImobParcelaCriadaEmAberto")
                         _clause.AddJoinCondition(where)
                     End If
 
@@ -2002,7 +2002,7 @@ Public MustInherit Class _GestaoFinImobParcelaCriadaEmAberto
                     If _clause.JoinConditions.ContainsKey("ValorReajustado_gfea") Then
                         where = _clause.JoinConditions("ValorReajustado_gfea")
                     Else
-                        where = New JoinCondition("ValorReajustado_gfea", Parameters.ValorReajustado_gfea, "", WhereParameter.Operand.CF_Igual, False, Nothing, "GestaoFinImobParcelaCriadaEmAberto")
+                        where = New JoinCondition("ValorReajustado_gfea", Parameters.ValorReajustado_gfea, "", WhereParameter.Operand.Equal, False, Nothing, "GestaoFinImobParcelaCriadaEmAberto")
                         _clause.AddJoinCondition(where)
                     End If
 
@@ -2017,7 +2017,7 @@ Public MustInherit Class _GestaoFinImobParcelaCriadaEmAberto
                     If _clause.JoinConditions.ContainsKey("ValorPrincipal_gfea") Then
                         where = _clause.JoinConditions("ValorPrincipal_gfea")
                     Else
-                        where = New JoinCondition("ValorPrincipal_gfea", Parameters.ValorPrincipal_gfea, "", WhereParameter.Operand.CF_Igual, False, Nothing, "GestaoFinImobParcelaCriadaEmAberto")
+                        where = New JoinCondition("ValorPrincipal_gfea", Parameters.ValorPrincipal_gfea, "", WhereParameter.Operand.Equal, False, Nothing, "GestaoFinImobParcelaCriadaEmAberto")
                         _clause.AddJoinCondition(where)
                     End If
 
@@ -2032,7 +2032,7 @@ Public MustInherit Class _GestaoFinImobParcelaCriadaEmAberto
                     If _clause.JoinConditions.ContainsKey("ValorJuros_gfea") Then
                         where = _clause.JoinConditions("ValorJuros_gfea")
                     Else
-                        where = New JoinCondition("ValorJuros_gfea", Parameters.ValorJuros_gfea, "", WhereParameter.Operand.CF_Igual, False, Nothing, "GestaoFinImobParcelaCriadaEmAberto")
+                        where = New JoinCondition("ValorJuros_gfea", Parameters.ValorJuros_gfea, "", WhereParameter.Operand.Equal, False, Nothing, "GestaoFinImobParcelaCriadaEmAberto")
                         _clause.AddJoinCondition(where)
                     End If
 
@@ -2047,7 +2047,7 @@ Public MustInherit Class _GestaoFinImobParcelaCriadaEmAberto
                     If _clause.JoinConditions.ContainsKey("ValorCorrecao_gfea") Then
                         where = _clause.JoinConditions("ValorCorrecao_gfea")
                     Else
-                        where = New JoinCondition("ValorCorrecao_gfea", Parameters.ValorCorrecao_gfea, "", WhereParameter.Operand.CF_Igual, False, Nothing, "GestaoFinImobParcelaCriadaEmAberto")
+                        where = New JoinCondition("ValorCorrecao_gfea", Parameters.ValorCorrecao_gfea, "", WhereParameter.Operand.Equal, False, Nothing, "GestaoFinImobParcelaCriadaEmAberto")
                         _clause.AddJoinCondition(where)
                     End If
 
@@ -2062,7 +2062,7 @@ Public MustInherit Class _GestaoFinImobParcelaCriadaEmAberto
                     If _clause.JoinConditions.ContainsKey("DataCalculo_gfea") Then
                         where = _clause.JoinConditions("DataCalculo_gfea")
                     Else
-                        where = New JoinCondition("DataCalculo_gfea", Parameters.DataCalculo_gfea, "", WhereParameter.Operand.CF_Igual, False, Nothing, "GestaoFinImobParcelaCriadaEmAberto")
+                        where = New JoinCondition("DataCalculo_gfea", Parameters.DataCalculo_gfea, "", WhereParameter.Operand.Equal, False, Nothing, "GestaoFinImobParcelaCriadaEmAberto")
                         _clause.AddJoinCondition(where)
                     End If
 
@@ -2077,7 +2077,7 @@ Public MustInherit Class _GestaoFinImobParcelaCriadaEmAberto
                     If _clause.JoinConditions.ContainsKey("Vencimento_gfea") Then
                         where = _clause.JoinConditions("Vencimento_gfea")
                     Else
-                        where = New JoinCondition("Vencimento_gfea", Parameters.Vencimento_gfea, "", WhereParameter.Operand.CF_Igual, False, Nothing, "GestaoFinImobParcelaCriadaEmAberto")
+                        where = New JoinCondition("Vencimento_gfea", Parameters.Vencimento_gfea, "", WhereParameter.Operand.Equal, False, Nothing, "GestaoFinImobParcelaCriadaEmAberto")
                         _clause.AddJoinCondition(where)
                     End If
 

@@ -662,8 +662,7 @@ Public MustInherit Class _HierarquiaIntegrante
 	End Class
 
 	''' <summary>
-	''' Created on the first call and then reused. The backing field is excluded from
-	''' serialization.
+	''' Created on the first call and then reused.
 	''' </summary>
 	Public Function ColumnNamesCOM() As HierarquiaIntegranteColumnNames
 		If us Is Nothing Then
@@ -671,7 +670,6 @@ Public MustInherit Class _HierarquiaIntegrante
 		End If
 		Return us
 	End Function
-	<NonSerialized()> _
 	Private us As HierarquiaIntegranteColumnNames
 
 

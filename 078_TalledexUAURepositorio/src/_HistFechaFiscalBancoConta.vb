@@ -962,7 +962,6 @@ End Property
 	''' ComVisible(False).
 	''' </summary>
 	<Microsoft.VisualBasic.ComClass() > _
-	<System.Runtime.InteropServices.ClassInterface(System.Runtime.InteropServices.ClassInterfaceType.None)> _
 	Public class HistFechaFiscalBancoContaColumnNames
 	    Public ReadOnly Property NumHist_hffbc() As String
 			Get

@@ -815,7 +815,6 @@ Public MustInherit Class _HistoricoEntrega
 	End Class
 	
    	<Global.Microsoft.VisualBasic.ComClass>
-   	<System.Runtime.InteropServices.ClassInterface(System.Runtime.InteropServices.ClassInterfaceType.None)>
 	Public Class HistoricoEntregaColumnNames
 
 		Public ReadOnly Property Empresa_Hen() As String 

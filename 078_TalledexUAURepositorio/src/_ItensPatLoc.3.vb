@@ -757,7 +757,6 @@ Partial Public MustInherit Class _ItensPatLoc
 
 #Region "ColumnNames - Responsável por conter nomes que correspondem a um campo da tabela"
 
-    <ComClass()>
     Partial Public Class ItensPatLocColumnNames
         Implements _ItensPatLoc.ItensPatLocColumnNames._ItensPatLocColumnNames
 

@@ -1359,7 +1359,7 @@ Public MustInherit Class _Medicoes
 	''' the like, with no NULL test. To tell NULL apart from a value, use IsColumnNull or the s_
 	''' properties.
 	''' </summary>
-	Public Overridable Property [Empresa_med] As [Short]
+	Public Overridable Property [Empresa_med] As Short
 		Get
 			Return MyBase.GetShort(MyBase.GetField(fields.Empresa_med, ColumnNames.Empresa_med))
 		End Get

@@ -256,7 +256,6 @@ Public MustInherit Class _MeiosDeRecebimento
     ''' <summary>
     ''' It is use to access the COM column names
     ''' </summary>
-    <ClassInterface(ClassInterfaceType.None)>
     <Microsoft.VisualBasic.ComClass>
     Public Class MeiosDeRecebimentoColumnNames
 

@@ -1244,7 +1244,7 @@ Public MustInherit Class _PendenciaObs
 				Get
 					' Each read creates an EqualTo condition and adds it under QuerySource, so two
 					' reads add two conditions.
-					Dim where As WhereParameter = new WhereParameter(ColumnNames.Num_pdo, Parameters.Num_pdo, WhereParameter.Operand.EqualTo)
+					Dim where As WhereParameter = new WhereParameter(ColumnNames.Num_pdo, Parameters.Num_pdo, WhereParameter.Operand.Equal)
 					Me._clause._entity.Query.AddWhereParemeter(_clause._entity.QuerySource, where)
 					Return where
 				End Get
@@ -1252,7 +1252,7 @@ Public MustInherit Class _PendenciaObs
 
 			Public ReadOnly Property QuemRPen_pdo() As WhereParameter
 				Get
-					Dim where As WhereParameter = new WhereParameter(ColumnNames.QuemRPen_pdo, Parameters.QuemRPen_pdo, WhereParameter.Operand.EqualTo)
+					Dim where As WhereParameter = new WhereParameter(ColumnNames.QuemRPen_pdo, Parameters.QuemRPen_pdo, WhereParameter.Operand.Equal)
 					Me._clause._entity.Query.AddWhereParemeter(_clause._entity.QuerySource, where)
 					Return where
 				End Get
@@ -1260,7 +1260,7 @@ Public MustInherit Class _PendenciaObs
 
 			Public ReadOnly Property QdoLPen_pdo() As WhereParameter
 				Get
-					Dim where As WhereParameter = new WhereParameter(ColumnNames.QdoLPen_pdo, Parameters.QdoLPen_pdo, WhereParameter.Operand.EqualTo)
+					Dim where As WhereParameter = new WhereParameter(ColumnNames.QdoLPen_pdo, Parameters.QdoLPen_pdo, WhereParameter.Operand.Equal)
 					Me._clause._entity.Query.AddWhereParemeter(_clause._entity.QuerySource, where)
 					Return where
 				End Get
@@ -1268,7 +1268,7 @@ Public MustInherit Class _PendenciaObs
 
 			Public ReadOnly Property NumPen_pdo() As WhereParameter
 				Get
-					Dim where As WhereParameter = new WhereParameter(ColumnNames.NumPen_pdo, Parameters.NumPen_pdo, WhereParameter.Operand.EqualTo)
+					Dim where As WhereParameter = new WhereParameter(ColumnNames.NumPen_pdo, Parameters.NumPen_pdo, WhereParameter.Operand.Equal)
 					Me._clause._entity.Query.AddWhereParemeter(_clause._entity.QuerySource, where)
 					Return where
 				End Get
@@ -1276,7 +1276,7 @@ Public MustInherit Class _PendenciaObs
 
 			Public ReadOnly Property UsrCad_pdo() As WhereParameter
 				Get
-					Dim where As WhereParameter = new WhereParameter(ColumnNames.UsrCad_pdo, Parameters.UsrCad_pdo, WhereParameter.Operand.EqualTo)
+					Dim where As WhereParameter = new WhereParameter(ColumnNames.UsrCad_pdo, Parameters.UsrCad_pdo, WhereParameter.Operand.Equal)
 					Me._clause._entity.Query.AddWhereParemeter(_clause._entity.QuerySource, where)
 					Return where
 				End Get
@@ -1284,7 +1284,7 @@ Public MustInherit Class _PendenciaObs
 
 			Public ReadOnly Property Obs_pdo() As WhereParameter
 				Get
-					Dim where As WhereParameter = new WhereParameter(ColumnNames.Obs_pdo, Parameters.Obs_pdo, WhereParameter.Operand.EqualTo)
+					Dim where As WhereParameter = new WhereParameter(ColumnNames.Obs_pdo, Parameters.Obs_pdo, WhereParameter.Operand.Equal)
 					Me._clause._entity.Query.AddWhereParemeter(_clause._entity.QuerySource, where)
 					Return where
 				End Get
@@ -1292,7 +1292,7 @@ Public MustInherit Class _PendenciaObs
 
 			Public ReadOnly Property DataCad_pdo() As WhereParameter
 				Get
-					Dim where As WhereParameter = new WhereParameter(ColumnNames.DataCad_pdo, Parameters.DataCad_pdo, WhereParameter.Operand.EqualTo)
+					Dim where As WhereParameter = new WhereParameter(ColumnNames.DataCad_pdo, Parameters.DataCad_pdo, WhereParameter.Operand.Equal)
 					Me._clause._entity.Query.AddWhereParemeter(_clause._entity.QuerySource, where)
 					Return where
 				End Get
@@ -1300,7 +1300,7 @@ Public MustInherit Class _PendenciaObs
 
 			Public ReadOnly Property VisivelUAUweb_pdo() As WhereParameter
 				Get
-					Dim where As WhereParameter = new WhereParameter(ColumnNames.VisivelUAUweb_pdo, Parameters.VisivelUAUweb_pdo, WhereParameter.Operand.EqualTo)
+					Dim where As WhereParameter = new WhereParameter(ColumnNames.VisivelUAUweb_pdo, Parameters.VisivelUAUweb_pdo, WhereParameter.Operand.Equal)
 					Me._clause._entity.Query.AddWhereParemeter(_clause._entity.QuerySource, where)
 					Return where
 				End Get
@@ -1308,7 +1308,7 @@ Public MustInherit Class _PendenciaObs
 
 			Public ReadOnly Property Tipo_pdo() As WhereParameter
 				Get
-					Dim where As WhereParameter = new WhereParameter(ColumnNames.Tipo_pdo, Parameters.Tipo_pdo, WhereParameter.Operand.EqualTo)
+					Dim where As WhereParameter = new WhereParameter(ColumnNames.Tipo_pdo, Parameters.Tipo_pdo, WhereParameter.Operand.Equal)
 					Me._clause._entity.Query.AddWhereParemeter(_clause._entity.QuerySource, where)
 					Return where
 				End Get
@@ -1624,7 +1624,7 @@ Public MustInherit Class _PendenciaObs
 			Return _joinparameter.JoinConditions(ParentColumnName)
 		
 		Else
-			Dim c As New JoinCondition(ParentColumnName, ColumnParameter, "", WhereParameter.Operand.EqualTo, false, Nothing, Nothing)
+			Dim c As New JoinCondition(ParentColumnName, ColumnParameter, "", WhereParameter.Operand.Equal, false, Nothing, Nothing)
 			_joinparameter.AddJoinCondition(c)
 			Return c
 		End If
@@ -1762,7 +1762,7 @@ Public MustInherit Class _PendenciaObs
 						Return _clause.JoinConditions("Num_pdo")
 					
 					Else
-						Dim Jc As New JoinCondition("Num_pdo", PendenciaObs.Parameters.Num_pdo, "", WhereParameter.Operand.EqualTo, False, Nothing, "PendenciaObs")
+						Dim Jc As New JoinCondition("Num_pdo", PendenciaObs.Parameters.Num_pdo, "", WhereParameter.Operand.Equal, False, Nothing, "PendenciaObs")
 						_clause.AddJoinCondition(Jc)
 						Return Jc
 					End If
@@ -1777,7 +1777,7 @@ Public MustInherit Class _PendenciaObs
 						Return _clause.JoinConditions("QuemRPen_pdo")
 					
 					Else
-						Dim Jc As New JoinCondition("QuemRPen_pdo", PendenciaObs.Parameters.QuemRPen_pdo, "", WhereParameter.Operand.EqualTo, False, Nothing, "PendenciaObs")
+						Dim Jc As New JoinCondition("QuemRPen_pdo", PendenciaObs.Parameters.QuemRPen_pdo, "", WhereParameter.Operand.Equal, False, Nothing, "PendenciaObs")
 						_clause.AddJoinCondition(Jc)
 						Return Jc
 					End If
@@ -1792,7 +1792,7 @@ Public MustInherit Class _PendenciaObs
 						Return _clause.JoinConditions("QdoLPen_pdo")
 					
 					Else
-						Dim Jc As New JoinCondition("QdoLPen_pdo", PendenciaObs.Parameters.QdoLPen_pdo, "", WhereParameter.Operand.EqualTo, False, Nothing, "PendenciaObs")
+						Dim Jc As New JoinCondition("QdoLPen_pdo", PendenciaObs.Parameters.QdoLPen_pdo, "", WhereParameter.Operand.Equal, False, Nothing, "PendenciaObs")
 						_clause.AddJoinCondition(Jc)
 						Return Jc
 					End If
@@ -1807,7 +1807,7 @@ Public MustInherit Class _PendenciaObs
 						Return _clause.JoinConditions("NumPen_pdo")
 					
 					Else
-						Dim Jc As New JoinCondition("NumPen_pdo", PendenciaObs.Parameters.NumPen_pdo, "", WhereParameter.Operand.EqualTo, False, Nothing, "PendenciaObs")
+						Dim Jc As New JoinCondition("NumPen_pdo", PendenciaObs.Parameters.NumPen_pdo, "", WhereParameter.Operand.Equal, False, Nothing, "PendenciaObs")
 						_clause.AddJoinCondition(Jc)
 						Return Jc
 					End If
@@ -1822,7 +1822,7 @@ Public MustInherit Class _PendenciaObs
 						Return _clause.JoinConditions("UsrCad_pdo")
 					
 					Else
-						Dim Jc As New JoinCondition("UsrCad_pdo", PendenciaObs.Parameters.UsrCad_pdo, "", WhereParameter.Operand.EqualTo, False, Nothing, "PendenciaObs")
+						Dim Jc As New JoinCondition("UsrCad_pdo", PendenciaObs.Parameters.UsrCad_pdo, "", WhereParameter.Operand.Equal, False, Nothing, "PendenciaObs")
 						_clause.AddJoinCondition(Jc)
 						Return Jc
 					End If
@@ -1837,7 +1837,7 @@ Public MustInherit Class _PendenciaObs
 						Return _clause.JoinConditions("Obs_pdo")
 					
 					Else
-						Dim Jc As New JoinCondition("Obs_pdo", PendenciaObs.Parameters.Obs_pdo, "", WhereParameter.Operand.EqualTo, False, Nothing, "PendenciaObs")
+						Dim Jc As New JoinCondition("Obs_pdo", PendenciaObs.Parameters.Obs_pdo, "", WhereParameter.Operand.Equal, False, Nothing, "PendenciaObs")
 						_clause.AddJoinCondition(Jc)
 						Return Jc
 					End If
@@ -1852,7 +1852,7 @@ Public MustInherit Class _PendenciaObs
 						Return _clause.JoinConditions("DataCad_pdo")
 					
 					Else
-						Dim Jc As New JoinCondition("DataCad_pdo", PendenciaObs.Parameters.DataCad_pdo, "", WhereParameter.Operand.EqualTo, False, Nothing, "PendenciaObs")
+						Dim Jc As New JoinCondition("DataCad_pdo", PendenciaObs.Parameters.DataCad_pdo, "", WhereParameter.Operand.Equal, False, Nothing, "PendenciaObs")
 						_clause.AddJoinCondition(Jc)
 						Return Jc
 					End If
@@ -1867,7 +1867,7 @@ Public MustInherit Class _PendenciaObs
 						Return _clause.JoinConditions("VisivelUAUweb_pdo")
 					
 					Else
-						Dim Jc As New JoinCondition("VisivelUAUweb_pdo", PendenciaObs.Parameters.VisivelUAUweb_pdo, "", WhereParameter.Operand.EqualTo, False, Nothing, "PendenciaObs")
+						Dim Jc As New JoinCondition("VisivelUAUweb_pdo", PendenciaObs.Parameters.VisivelUAUweb_pdo, "", WhereParameter.Operand.Equal, False, Nothing, "PendenciaObs")
 						_clause.AddJoinCondition(Jc)
 						Return Jc
 					End If
@@ -1882,7 +1882,7 @@ Public MustInherit Class _PendenciaObs
 						Return _clause.JoinConditions("Tipo_pdo")
 					
 					Else
-						Dim Jc As New JoinCondition("Tipo_pdo", PendenciaObs.Parameters.Tipo_pdo, "", WhereParameter.Operand.EqualTo, False, Nothing, "PendenciaObs")
+						Dim Jc As New JoinCondition("Tipo_pdo", PendenciaObs.Parameters.Tipo_pdo, "", WhereParameter.Operand.Equal, False, Nothing, "PendenciaObs")
 						_clause.AddJoinCondition(Jc)
 						Return Jc
 					End If

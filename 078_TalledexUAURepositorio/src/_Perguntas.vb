@@ -1089,7 +1089,6 @@ End Function
 	''' This exposes the same names as ColumnNames, but as instance properties, because constants
 	''' cannot be read through ComClass.
 	''' </summary>
-	<ClassInterface (ClassInterfaceType.None )>
 	<ComClass()>
 	Public Class PerguntasColumnNames
 

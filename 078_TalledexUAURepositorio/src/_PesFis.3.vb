@@ -804,8 +804,7 @@ Partial Public MustInherit Class _PesFis
 
 #Region "ColumnNames"
 
-    <System.Runtime.InteropServices.ClassInterface(System.Runtime.InteropServices.ClassInterfaceType.None), _
-    Microsoft.VisualBasic.ComClass()> _
+    <Microsoft.VisualBasic.ComClass()> _
     Partial Public Class PesFisColumnNames
 
         ''' <summary>

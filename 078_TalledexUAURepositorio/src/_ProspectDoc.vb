@@ -262,8 +262,7 @@ Public MustInherit Class _ProspectDoc
 	''' COM clients see only instance members, so the column names from ColumnNames are repeated
 	''' here as read-only properties. Keep the two lists in step.
 	''' </summary>
-	<System.Runtime.InteropServices.ClassInterface(System.Runtime.InteropServices.ClassInterfaceType.None), _
- Global.Microsoft.VisualBasic.ComClass()> _
+	<Global.Microsoft.VisualBasic.ComClass()> _
 Public class ProspectDocColumnNames
 
 		Public ReadOnly Property NumPpt_ppd() As String

@@ -712,15 +712,13 @@ Partial Public MustInherit Class _ProvDesc
 #End Region
 
 
-    <System.Runtime.InteropServices.ClassInterface(System.Runtime.InteropServices.ClassInterfaceType.None)> _
     <Global.Microsoft.VisualBasic.ComClass()> _
     Partial Public Class ProvDescColumnNames
 
 
         ''' <summary>
-        ''' ProvDescColumnNames is marked ComClass with ClassInterfaceType.None. As a result, COM
-        ''' clients see only the interface that ComClass builds from these public members, not an
-        ''' automatically generated class interface. The properties are instance members, so a COM
+        ''' ProvDescColumnNames is marked ComClass. As a result, COM
+        ''' clients see the interface that ComClass builds from these public members. The properties are instance members, so a COM
         ''' client has to create an instance before reading them. Each property returns its own name
         ''' as text, and these are the same literals GetInfoData passes to IsColumnNull and
         ''' SetColumnNull. A renamed column therefore needs both places changed, and renaming a

@@ -116,7 +116,6 @@ Partial Public MustInherit Class _RegistroRecebiveisVinculoContratoMutuario
 	''' reached through a COM interface, so the names are repeated as read-only properties. Each
 	''' string must match its counterpart in ColumnNames.
 	''' </summary>
-	<System.Runtime.InteropServices.ClassInterfaceAttribute(System.Runtime.InteropServices.ClassInterfaceType.None)> _
 	<Microsoft.VisualBasic.ComClass()> Public Class RegistroRecebiveisVinculoContratoMutuarioColumnNames
 		Public ReadOnly Property Num_rrvcm As String
 			Get

@@ -1123,7 +1123,7 @@ Public MustInherit Class _RequisicaoParametrosProjecao
         ''' </summary>
         Public ReadOnly Property Empresa_rpp() As WhereParameter
             Get
-                Dim where As WhereParameter = New WhereParameter(ColumnNames.Empresa_rpp, Parameters.Empresa_rpp, WhereParameter.Operand.EqualTo)
+                Dim where As WhereParameter = New WhereParameter(ColumnNames.Empresa_rpp, Parameters.Empresa_rpp, WhereParameter.Operand.Equal)
                 Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
                 Return where
             End Get
@@ -1131,7 +1131,7 @@ Public MustInherit Class _RequisicaoParametrosProjecao
 
         Public ReadOnly Property Obra_rpp() As WhereParameter
             Get
-                Dim where As WhereParameter = New WhereParameter(ColumnNames.Obra_rpp, Parameters.Obra_rpp, WhereParameter.Operand.EqualTo)
+                Dim where As WhereParameter = New WhereParameter(ColumnNames.Obra_rpp, Parameters.Obra_rpp, WhereParameter.Operand.Equal)
                 Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
                 Return where
             End Get
@@ -1139,7 +1139,7 @@ Public MustInherit Class _RequisicaoParametrosProjecao
 
         Public ReadOnly Property NumPedReq_rpp() As WhereParameter
             Get
-                Dim where As WhereParameter = New WhereParameter(ColumnNames.NumPedReq_rpp, Parameters.NumPedReq_rpp, WhereParameter.Operand.EqualTo)
+                Dim where As WhereParameter = New WhereParameter(ColumnNames.NumPedReq_rpp, Parameters.NumPedReq_rpp, WhereParameter.Operand.Equal)
                 Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
                 Return where
             End Get
@@ -1147,7 +1147,7 @@ Public MustInherit Class _RequisicaoParametrosProjecao
 
         Public ReadOnly Property CategMovFin_rpp() As WhereParameter
             Get
-                Dim where As WhereParameter = New WhereParameter(ColumnNames.CategMovFin_rpp, Parameters.CategMovFin_rpp, WhereParameter.Operand.EqualTo)
+                Dim where As WhereParameter = New WhereParameter(ColumnNames.CategMovFin_rpp, Parameters.CategMovFin_rpp, WhereParameter.Operand.Equal)
                 Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
                 Return where
             End Get
@@ -1155,7 +1155,7 @@ Public MustInherit Class _RequisicaoParametrosProjecao
 
         Public ReadOnly Property Banco_rpp() As WhereParameter
             Get
-                Dim where As WhereParameter = New WhereParameter(ColumnNames.Banco_rpp, Parameters.Banco_rpp, WhereParameter.Operand.EqualTo)
+                Dim where As WhereParameter = New WhereParameter(ColumnNames.Banco_rpp, Parameters.Banco_rpp, WhereParameter.Operand.Equal)
                 Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
                 Return where
             End Get
@@ -1163,7 +1163,7 @@ Public MustInherit Class _RequisicaoParametrosProjecao
 
         Public ReadOnly Property Conta_rpp() As WhereParameter
             Get
-                Dim where As WhereParameter = New WhereParameter(ColumnNames.Conta_rpp, Parameters.Conta_rpp, WhereParameter.Operand.EqualTo)
+                Dim where As WhereParameter = New WhereParameter(ColumnNames.Conta_rpp, Parameters.Conta_rpp, WhereParameter.Operand.Equal)
                 Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
                 Return where
             End Get
@@ -1171,7 +1171,7 @@ Public MustInherit Class _RequisicaoParametrosProjecao
 
         Public ReadOnly Property QtdeParc_rpp() As WhereParameter
             Get
-                Dim where As WhereParameter = New WhereParameter(ColumnNames.QtdeParc_rpp, Parameters.QtdeParc_rpp, WhereParameter.Operand.EqualTo)
+                Dim where As WhereParameter = New WhereParameter(ColumnNames.QtdeParc_rpp, Parameters.QtdeParc_rpp, WhereParameter.Operand.Equal)
                 Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
                 Return where
             End Get
@@ -1179,7 +1179,7 @@ Public MustInherit Class _RequisicaoParametrosProjecao
 
         Public ReadOnly Property DataInicParc_rpp() As WhereParameter
             Get
-                Dim where As WhereParameter = New WhereParameter(ColumnNames.DataInicParc_rpp, Parameters.DataInicParc_rpp, WhereParameter.Operand.EqualTo)
+                Dim where As WhereParameter = New WhereParameter(ColumnNames.DataInicParc_rpp, Parameters.DataInicParc_rpp, WhereParameter.Operand.Equal)
                 Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
                 Return where
             End Get
@@ -1187,7 +1187,7 @@ Public MustInherit Class _RequisicaoParametrosProjecao
 
         Public ReadOnly Property TipoVencParc_rpp() As WhereParameter
             Get
-                Dim where As WhereParameter = New WhereParameter(ColumnNames.TipoVencParc_rpp, Parameters.TipoVencParc_rpp, WhereParameter.Operand.EqualTo)
+                Dim where As WhereParameter = New WhereParameter(ColumnNames.TipoVencParc_rpp, Parameters.TipoVencParc_rpp, WhereParameter.Operand.Equal)
                 Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
                 Return where
             End Get
@@ -1600,7 +1600,7 @@ Public MustInherit Class _RequisicaoParametrosProjecao
                     Return _clause.JoinConditions(ColumnNames.Empresa_rpp)
                 End If
 
-                Dim where As JoinCondition = New JoinCondition(ColumnNames.Empresa_rpp, Parameters.Empresa_rpp, "", WhereParameter.Operand.EqualTo, False, Nothing, "RequisicaoParametrosProjecao")
+                Dim where As JoinCondition = New JoinCondition(ColumnNames.Empresa_rpp, Parameters.Empresa_rpp, "", WhereParameter.Operand.Equal, False, Nothing, "RequisicaoParametrosProjecao")
                 _clause.AddJoinCondition(where)
                 Return where
             End Get
@@ -1612,7 +1612,7 @@ Public MustInherit Class _RequisicaoParametrosProjecao
                     Return _clause.JoinConditions(ColumnNames.Obra_rpp)
                 End If
 
-                Dim where As JoinCondition = New JoinCondition(ColumnNames.Obra_rpp, Parameters.Obra_rpp, "", WhereParameter.Operand.EqualTo, False, Nothing, "RequisicaoParametrosProjecao")
+                Dim where As JoinCondition = New JoinCondition(ColumnNames.Obra_rpp, Parameters.Obra_rpp, "", WhereParameter.Operand.Equal, False, Nothing, "RequisicaoParametrosProjecao")
                 _clause.AddJoinCondition(where)
                 Return where
             End Get
@@ -1624,7 +1624,7 @@ Public MustInherit Class _RequisicaoParametrosProjecao
                     Return _clause.JoinConditions(ColumnNames.NumPedReq_rpp)
                 End If
 
-                Dim where As JoinCondition = New JoinCondition(ColumnNames.NumPedReq_rpp, Parameters.NumPedReq_rpp, "", WhereParameter.Operand.EqualTo, False, Nothing, "RequisicaoParametrosProjecao")
+                Dim where As JoinCondition = New JoinCondition(ColumnNames.NumPedReq_rpp, Parameters.NumPedReq_rpp, "", WhereParameter.Operand.Equal, False, Nothing, "RequisicaoParametrosProjecao")
                 _clause.AddJoinCondition(where)
                 Return where
             End Get
@@ -1636,7 +1636,7 @@ Public MustInherit Class _RequisicaoParametrosProjecao
                     Return _clause.JoinConditions(ColumnNames.CategMovFin_rpp)
                 End If
 
-                Dim where As JoinCondition = New JoinCondition(ColumnNames.CategMovFin_rpp, Parameters.CategMovFin_rpp, "", WhereParameter.Operand.EqualTo, False, Nothing, "RequisicaoParametrosProjecao")
+                Dim where As JoinCondition = New JoinCondition(ColumnNames.CategMovFin_rpp, Parameters.CategMovFin_rpp, "", WhereParameter.Operand.Equal, False, Nothing, "RequisicaoParametrosProjecao")
                 _clause.AddJoinCondition(where)
                 Return where
             End Get
@@ -1648,7 +1648,7 @@ Public MustInherit Class _RequisicaoParametrosProjecao
                     Return _clause.JoinConditions(ColumnNames.Banco_rpp)
                 End If
 
-                Dim where As JoinCondition = New JoinCondition(ColumnNames.Banco_rpp, Parameters.Banco_rpp, "", WhereParameter.Operand.EqualTo, False, Nothing, "RequisicaoParametrosProjecao")
+                Dim where As JoinCondition = New JoinCondition(ColumnNames.Banco_rpp, Parameters.Banco_rpp, "", WhereParameter.Operand.Equal, False, Nothing, "RequisicaoParametrosProjecao")
                 _clause.AddJoinCondition(where)
                 Return where
             End Get
@@ -1660,7 +1660,7 @@ Public MustInherit Class _RequisicaoParametrosProjecao
                     Return _clause.JoinConditions(ColumnNames.Conta_rpp)
                 End If
 
-                Dim where As JoinCondition = New JoinCondition(ColumnNames.Conta_rpp, Parameters.Conta_rpp, "", WhereParameter.Operand.EqualTo, False, Nothing, "RequisicaoParametrosProjecao")
+                Dim where As JoinCondition = New JoinCondition(ColumnNames.Conta_rpp, Parameters.Conta_rpp, "", WhereParameter.Operand.Equal, False, Nothing, "RequisicaoParametrosProjecao")
                 _clause.AddJoinCondition(where)
                 Return where
             End Get
@@ -1672,7 +1672,7 @@ Public MustInherit Class _RequisicaoParametrosProjecao
                     Return _clause.JoinConditions(ColumnNames.QtdeParc_rpp)
                 End If
 
-                Dim where As JoinCondition = New JoinCondition(ColumnNames.QtdeParc_rpp, Parameters.QtdeParc_rpp, "", WhereParameter.Operand.EqualTo, False, Nothing, "RequisicaoParametrosProjecao")
+                Dim where As JoinCondition = New JoinCondition(ColumnNames.QtdeParc_rpp, Parameters.QtdeParc_rpp, "", WhereParameter.Operand.Equal, False, Nothing, "RequisicaoParametrosProjecao")
                 _clause.AddJoinCondition(where)
                 Return where
             End Get
@@ -1684,7 +1684,7 @@ Public MustInherit Class _RequisicaoParametrosProjecao
                     Return _clause.JoinConditions(ColumnNames.DataInicParc_rpp)
                 End If
 
-                Dim where As JoinCondition = New JoinCondition(ColumnNames.DataInicParc_rpp, Parameters.DataInicParc_rpp, "", WhereParameter.Operand.EqualTo, False, Nothing, "RequisicaoParametrosProjecao")
+                Dim where As JoinCondition = New JoinCondition(ColumnNames.DataInicParc_rpp, Parameters.DataInicParc_rpp, "", WhereParameter.Operand.Equal, False, Nothing, "RequisicaoParametrosProjecao")
                 _clause.AddJoinCondition(where)
                 Return where
             End Get
@@ -1696,7 +1696,7 @@ Public MustInherit Class _RequisicaoParametrosProjecao
                     Return _clause.JoinConditions(ColumnNames.TipoVencParc_rpp)
                 End If
 
-                Dim where As JoinCondition = New JoinCondition(ColumnNames.TipoVencParc_rpp, Parameters.TipoVencParc_rpp, "", WhereParameter.Operand.EqualTo, False, Nothing, "RequisicaoParametrosProjecao")
+                Dim where As JoinCondition = New JoinCondition(ColumnNames.TipoVencParc_rpp, Parameters.TipoVencParc_rpp, "", WhereParameter.Operand.Equal, False, Nothing, "RequisicaoParametrosProjecao")
                 _clause.AddJoinCondition(where)
                 Return where
             End Get

@@ -1196,7 +1196,6 @@ End Class
    ''' COM-visible copy of the column names, exposed through properties because COM clients cannot
    ''' read the constants of ColumnNames, which is hidden from COM.
    ''' </summary>
-   <Runtime.InteropServices.ClassInterface(Runtime.InteropServices.ClassInterfaceType.None)>
    <Microsoft.VisualBasic.ComClass()>
    Public class SPCSerasaColumnNames 
 

@@ -1556,7 +1556,6 @@ Public MustInherit Class _SiPend
 	''' COM-visible mirror of ColumnNames. Constants cannot be exposed to COM, so each one is
 	''' wrapped in a read-only property.
 	''' </summary>
-	<System.Runtime.InteropServices.ClassInterface(System.Runtime.InteropServices.ClassInterfaceType.None)>
 	<Microsoft.VisualBasic.ComClass()> Public Class SiPendColumnNames
 		Public ReadOnly Property Empresa_si() As String
 			Get

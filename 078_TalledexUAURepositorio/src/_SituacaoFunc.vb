@@ -672,8 +672,7 @@ Public MustInherit Class _SituacaoFunc
 	''' <summary>
 	''' COM-visible copy of ColumnNames for COM callers that cannot read the shared constants.
 	''' </summary>
-	<ClassInterface(ClassInterfaceType.None), _
-	Microsoft.VisualBasic.ComClass()> _
+	<Microsoft.VisualBasic.ComClass()> _
     Public class SituacaoFuncColumnNames
 	
 		Public Readonly Property Codigo_SitF() As System.String

@@ -623,8 +623,6 @@ Public MustInherit Class _SubGrupoPatrimonio
     ''' Names are exposed here as properties because COM clients cannot read the constants in
     ''' ColumnNames.
     ''' </summary>
-    <System.Runtime.InteropServices.ClassInterface(
-          System.Runtime.InteropServices.ClassInterfaceType.None)>
     <ComClass()>
     Public Class SubGrupoPatrimonioColumnNames
 

@@ -691,7 +691,7 @@ Public MustInherit Class _TrechoDePara
 			Get
 				' Each read builds a new equality filter and adds it to the entity's query
 				' under this table's name.
-				Dim where As WhereParameter = New WhereParameter(ColumnNames.NumTrec_tredp, Parameters.NumTrec_tredp, WhereParameter.Operand.Es)
+				Dim where As WhereParameter = New WhereParameter(ColumnNames.NumTrec_tredp, Parameters.NumTrec_tredp, WhereParameter.Operand.Equal)
 				Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
 				Return where
 			End Get
@@ -699,7 +699,7 @@ Public MustInherit Class _TrechoDePara
 
 		Public ReadOnly Property NumEmpB_tredp() As WhereParameter
 			Get
-				Dim where As WhereParameter = New WhereParameter(ColumnNames.NumEmpB_tredp, Parameters.NumEmpB_tredp, WhereParameter.Operand.Es)
+				Dim where As WhereParameter = New WhereParameter(ColumnNames.NumEmpB_tredp, Parameters.NumEmpB_tredp, WhereParameter.Operand.Equal)
 				Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
 				Return where
 			End Get
@@ -707,7 +707,7 @@ Public MustInherit Class _TrechoDePara
 
 		Public ReadOnly Property NumTrecExterno_tredp() As WhereParameter
 			Get
-				Dim where As WhereParameter = New WhereParameter(ColumnNames.NumTrecExterno_tredp, Parameters.NumTrecExterno_tredp, WhereParameter.Operand.Es)
+				Dim where As WhereParameter = New WhereParameter(ColumnNames.NumTrecExterno_tredp, Parameters.NumTrecExterno_tredp, WhereParameter.Operand.Equal)
 				Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
 				Return where
 			End Get
@@ -715,7 +715,7 @@ Public MustInherit Class _TrechoDePara
 
 		Public ReadOnly Property NumCid_tredp() As WhereParameter
 			Get
-				Dim where As WhereParameter = New WhereParameter(ColumnNames.NumCid_tredp, Parameters.NumCid_tredp, WhereParameter.Operand.Es)
+				Dim where As WhereParameter = New WhereParameter(ColumnNames.NumCid_tredp, Parameters.NumCid_tredp, WhereParameter.Operand.Equal)
 				Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
 				Return where
 			End Get
@@ -897,7 +897,7 @@ End Class
 		If (Me._joinparameter.JoinConditions.ContainsKey(key)) Then
 			jc = CType(Me._joinparameter.JoinConditions(key),JoinCondition)
 		Else
-			jc = new JoinCondition(key, ColumnParameter,"",WhereParameter.Operand.Es,False, Nothing, Nothing)
+			jc = new JoinCondition(key, ColumnParameter,"",WhereParameter.Operand.Equal,False, Nothing, Nothing)
 			Me._joinparameter.AddJoinCondition(jc)
 		End If
 		Return jc
@@ -959,7 +959,7 @@ End Class
 			If Me._clause.JoinConditions.ContainsKey("NumTrec_tredp") Then
 				where = CType(Me._clause.JoinConditions("NumTrec_tredp"),JoinCondition)
 			Else
-				where = new JoinCondition("NumTrec_tredp", Parameters.NumTrec_tredp, "", WhereParameter.Operand.Es, False, Nothing, "TrechoDePara")
+				where = new JoinCondition("NumTrec_tredp", Parameters.NumTrec_tredp, "", WhereParameter.Operand.Equal, False, Nothing, "TrechoDePara")
                    Me._clause.AddJoinCondition(where)
 			End If
 			Return where
@@ -972,7 +972,7 @@ End Class
 			If Me._clause.JoinConditions.ContainsKey("NumEmpB_tredp") Then
 				where = CType(Me._clause.JoinConditions("NumEmpB_tredp"),JoinCondition)
 			Else
-				where = new JoinCondition("NumEmpB_tredp", Parameters.NumEmpB_tredp, "", WhereParameter.Operand.Es, False, Nothing, "TrechoDePara")
+				where = new JoinCondition("NumEmpB_tredp", Parameters.NumEmpB_tredp, "", WhereParameter.Operand.Equal, False, Nothing, "TrechoDePara")
                    Me._clause.AddJoinCondition(where)
 			End If
 			Return where
@@ -985,7 +985,7 @@ End Class
 			If Me._clause.JoinConditions.ContainsKey("NumTrecExterno_tredp") Then
 				where = CType(Me._clause.JoinConditions("NumTrecExterno_tredp"),JoinCondition)
 			Else
-				where = new JoinCondition("NumTrecExterno_tredp", Parameters.NumTrecExterno_tredp, "", WhereParameter.Operand.Es, False, Nothing, "TrechoDePara")
+				where = new JoinCondition("NumTrecExterno_tredp", Parameters.NumTrecExterno_tredp, "", WhereParameter.Operand.Equal, False, Nothing, "TrechoDePara")
                    Me._clause.AddJoinCondition(where)
 			End If
 			Return where
@@ -998,7 +998,7 @@ End Class
 			If Me._clause.JoinConditions.ContainsKey("NumCid_tredp") Then
 				where = CType(Me._clause.JoinConditions("NumCid_tredp"),JoinCondition)
 			Else
-				where = new JoinCondition("NumCid_tredp", Parameters.NumCid_tredp, "", WhereParameter.Operand.Es, False, Nothing, "TrechoDePara")
+				where = new JoinCondition("NumCid_tredp", Parameters.NumCid_tredp, "", WhereParameter.Operand.Equal, False, Nothing, "TrechoDePara")
                    Me._clause.AddJoinCondition(where)
 			End If
 			Return where

@@ -1493,8 +1493,7 @@ End Function
 ''' Exposes the column names to COM clients through properties. ColumnNames itself is hidden from
 ''' COM.
 ''' </summary>
-<System.Runtime.InteropServices.ClassInterfaceAttribute(System.Runtime.InteropServices.ClassInterfaceType.None),  _
-Microsoft.VisualBasic.ComClass> _
+<Microsoft.VisualBasic.ComClass> _
 Public Class ValoresRespColumnNames
 
 

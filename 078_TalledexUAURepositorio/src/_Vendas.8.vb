@@ -391,7 +391,6 @@ Partial Public MustInherit Class _Vendas
 
     End Class
 
-    <System.Runtime.InteropServices.ClassInterface(System.Runtime.InteropServices.ClassInterfaceType.None)> _
     <Microsoft.VisualBasic.ComClass()> Partial Public Class VendasColumnNames
 
         ''' <summary>

@@ -24,9 +24,9 @@ Partial Public MustInherit Class _VendasRecebidas
 
             ' The three key columns are copied without a null check, so the code relies on
             ' them always being populated.
-            objInfo.Empresa_vrec = _VendasRecebidas.Empresa_vrec
-            objInfo.Num_VRec = _VendasRecebidas.Num_VRec
-            objInfo.Obra_VRec = _VendasRecebidas.Obra_VRec
+            objInfo.Empresa_vrec = Me.Empresa_vrec
+            objInfo.Num_VRec = Me.Num_VRec
+            objInfo.Obra_VRec = Me.Obra_VRec
 
             ' This is the pattern for nullable columns. When the column is null, the info
             ' property is not assigned and keeps its constructor value, so the caller cannot
@@ -34,450 +34,450 @@ Partial Public MustInherit Class _VendasRecebidas
             If IsColumnNull("Contrato_VRec") Then
                 SetColumnNull("Contrato_VRec")
             Else
-                objInfo.Contrato_VRec = _VendasRecebidas.Contrato_VRec
+                objInfo.Contrato_VRec = Me.Contrato_VRec
 
             End If
 
             If IsColumnNull("Vendedor_VRec") Then
                 SetColumnNull("Vendedor_VRec")
             Else
-                objInfo.Vendedor_VRec = _VendasRecebidas.Vendedor_VRec
+                objInfo.Vendedor_VRec = Me.Vendedor_VRec
 
             End If
 
             If IsColumnNull("Cliente_VRec") Then
                 SetColumnNull("Cliente_VRec")
             Else
-                objInfo.Cliente_VRec = _VendasRecebidas.Cliente_VRec
+                objInfo.Cliente_VRec = Me.Cliente_VRec
 
             End If
 
             If IsColumnNull("ValorTot_VRec") Then
                 SetColumnNull("ValorTot_VRec")
             Else
-                objInfo.ValorTot_VRec = _VendasRecebidas.ValorTot_VRec
+                objInfo.ValorTot_VRec = Me.ValorTot_VRec
 
             End If
 
             If IsColumnNull("Juros_VRec") Then
                 SetColumnNull("Juros_VRec")
             Else
-                objInfo.Juros_VRec = _VendasRecebidas.Juros_VRec
+                objInfo.Juros_VRec = Me.Juros_VRec
 
             End If
 
             If IsColumnNull("Multa_VRec") Then
                 SetColumnNull("Multa_VRec")
             Else
-                objInfo.Multa_VRec = _VendasRecebidas.Multa_VRec
+                objInfo.Multa_VRec = Me.Multa_VRec
 
             End If
 
             If IsColumnNull("Desconto_VRec") Then
                 SetColumnNull("Desconto_VRec")
             Else
-                objInfo.Desconto_VRec = _VendasRecebidas.Desconto_VRec
+                objInfo.Desconto_VRec = Me.Desconto_VRec
 
             End If
 
             If IsColumnNull("User_VRec") Then
                 SetColumnNull("User_VRec")
             Else
-                objInfo.User_VRec = _VendasRecebidas.User_VRec
+                objInfo.User_VRec = Me.User_VRec
 
             End If
 
             If IsColumnNull("IntExt_VRec") Then
                 SetColumnNull("IntExt_VRec")
             Else
-                objInfo.IntExt_VRec = _VendasRecebidas.IntExt_VRec
+                objInfo.IntExt_VRec = Me.IntExt_VRec
 
             End If
 
             If IsColumnNull("Data_VRec") Then
                 SetColumnNull("Data_VRec")
             Else
-                objInfo.Data_VRec = _VendasRecebidas.Data_VRec
+                objInfo.Data_VRec = Me.Data_VRec
 
             End If
 
             If IsColumnNull("Status_VRec") Then
                 SetColumnNull("Status_VRec")
             Else
-                objInfo.Status_VRec = _VendasRecebidas.Status_VRec
+                objInfo.Status_VRec = Me.Status_VRec
 
             End If
 
             If IsColumnNull("UserStatus_VRec") Then
                 SetColumnNull("UserStatus_VRec")
             Else
-                objInfo.UserStatus_VRec = _VendasRecebidas.UserStatus_VRec
+                objInfo.UserStatus_VRec = Me.UserStatus_VRec
 
             End If
 
             If IsColumnNull("Acrescimo_VRec") Then
                 SetColumnNull("Acrescimo_VRec")
             Else
-                objInfo.Acrescimo_VRec = _VendasRecebidas.Acrescimo_VRec
+                objInfo.Acrescimo_VRec = Me.Acrescimo_VRec
 
             End If
 
             If IsColumnNull("PlanoIndexador_VRec") Then
                 SetColumnNull("PlanoIndexador_VRec")
             Else
-                objInfo.PlanoIndexador_VRec = _VendasRecebidas.PlanoIndexador_VRec
+                objInfo.PlanoIndexador_VRec = Me.PlanoIndexador_VRec
 
             End If
 
             If IsColumnNull("JurContrato_VRec") Then
                 SetColumnNull("JurContrato_VRec")
             Else
-                objInfo.JurContrato_VRec = _VendasRecebidas.JurContrato_VRec
+                objInfo.JurContrato_VRec = Me.JurContrato_VRec
 
             End If
 
             If IsColumnNull("Adiantamento_VRec") Then
                 SetColumnNull("Adiantamento_VRec")
             Else
-                objInfo.Adiantamento_VRec = _VendasRecebidas.Adiantamento_VRec
+                objInfo.Adiantamento_VRec = Me.Adiantamento_VRec
 
             End If
 
             If IsColumnNull("StatusEscritura_VRec") Then
                 SetColumnNull("StatusEscritura_VRec")
             Else
-                objInfo.StatusEscritura_VRec = _VendasRecebidas.StatusEscritura_VRec
+                objInfo.StatusEscritura_VRec = Me.StatusEscritura_VRec
 
             End If
 
             If IsColumnNull("StatusCobranca_VRec") Then
                 SetColumnNull("StatusCobranca_VRec")
             Else
-                objInfo.StatusCobranca_VRec = _VendasRecebidas.StatusCobranca_VRec
+                objInfo.StatusCobranca_VRec = Me.StatusCobranca_VRec
 
             End If
 
             If IsColumnNull("VlrCorretagem_VRec") Then
                 SetColumnNull("VlrCorretagem_VRec")
             Else
-                objInfo.VlrCorretagem_VRec = _VendasRecebidas.VlrCorretagem_VRec
+                objInfo.VlrCorretagem_VRec = Me.VlrCorretagem_VRec
 
             End If
 
             If IsColumnNull("VlrLiberarCorretor_VRec") Then
                 SetColumnNull("VlrLiberarCorretor_VRec")
             Else
-                objInfo.VlrLiberarCorretor_VRec = _VendasRecebidas.VlrLiberarCorretor_VRec
+                objInfo.VlrLiberarCorretor_VRec = Me.VlrLiberarCorretor_VRec
 
             End If
 
             If IsColumnNull("ReajusteAnual_VRec") Then
                 SetColumnNull("ReajusteAnual_VRec")
             Else
-                objInfo.ReajusteAnual_VRec = _VendasRecebidas.ReajusteAnual_VRec
+                objInfo.ReajusteAnual_VRec = Me.ReajusteAnual_VRec
 
             End If
 
             If IsColumnNull("GerarResiduo_VRec") Then
                 SetColumnNull("GerarResiduo_VRec")
             Else
-                objInfo.GerarResiduo_VRec = _VendasRecebidas.GerarResiduo_VRec
+                objInfo.GerarResiduo_VRec = Me.GerarResiduo_VRec
 
             End If
 
             ' CarenciaAtraso_VRec and RetroagirIdx_VRec have no null check, unlike the columns
             ' around them, so they are read even when the column is null.
-            objInfo.CarenciaAtraso_VRec = _VendasRecebidas.CarenciaAtraso_VRec
+            objInfo.CarenciaAtraso_VRec = Me.CarenciaAtraso_VRec
 
-            objInfo.RetroagirIdx_VRec = _VendasRecebidas.RetroagirIdx_VRec
+            objInfo.RetroagirIdx_VRec = Me.RetroagirIdx_VRec
 
             If IsColumnNull("DataBaseResiduo_Vrec") Then
                 SetColumnNull("DataBaseResiduo_Vrec")
             Else
-                objInfo.DataBaseResiduo_Vrec = _VendasRecebidas.DataBaseResiduo_Vrec
+                objInfo.DataBaseResiduo_Vrec = Me.DataBaseResiduo_Vrec
 
             End If
 
             ' CorrecaoAtr_VRec and CorrecaoProRata_VRec are also read with no null check.
-            objInfo.CorrecaoAtr_VRec = _VendasRecebidas.CorrecaoAtr_VRec
+            objInfo.CorrecaoAtr_VRec = Me.CorrecaoAtr_VRec
 
-            objInfo.CorrecaoProRata_VRec = _VendasRecebidas.CorrecaoProRata_VRec
+            objInfo.CorrecaoProRata_VRec = Me.CorrecaoProRata_VRec
 
             If IsColumnNull("Anexos_Vrec") Then
                 SetColumnNull("Anexos_Vrec")
             Else
-                objInfo.Anexos_Vrec = _VendasRecebidas.Anexos_Vrec
+                objInfo.Anexos_Vrec = Me.Anexos_Vrec
 
             End If
 
             If IsColumnNull("DataCessao_Vrec") Then
                 SetColumnNull("DataCessao_Vrec")
             Else
-                objInfo.DataCessao_Vrec = _VendasRecebidas.DataCessao_Vrec
+                objInfo.DataCessao_Vrec = Me.DataCessao_Vrec
 
             End If
 
             If IsColumnNull("DataCancel_Vrec") Then
                 SetColumnNull("DataCancel_Vrec")
             Else
-                objInfo.DataCancel_Vrec = _VendasRecebidas.DataCancel_Vrec
+                objInfo.DataCancel_Vrec = Me.DataCancel_Vrec
 
             End If
 
             If IsColumnNull("CodDvg_Vrec") Then
                 SetColumnNull("CodDvg_Vrec")
             Else
-                objInfo.CodDvg_Vrec = _VendasRecebidas.CodDvg_Vrec
+                objInfo.CodDvg_Vrec = Me.CodDvg_Vrec
 
             End If
 
             If IsColumnNull("NumFin_Vrec") Then
                 SetColumnNull("NumFin_Vrec")
             Else
-                objInfo.NumFin_Vrec = _VendasRecebidas.NumFin_Vrec
+                objInfo.NumFin_Vrec = Me.NumFin_Vrec
 
             End If
 
             ' The run from AniversarioContr_Vrec to ValProvisaoLongo_VRec is copied with no
             ' null checks. Wrapping one of them in the null pattern changes what the caller
             ' receives for a null column.
-            objInfo.AniversarioContr_Vrec = _VendasRecebidas.AniversarioContr_Vrec
+            objInfo.AniversarioContr_Vrec = Me.AniversarioContr_Vrec
 
-            objInfo.CobrarTaxaBol_Vrec = _VendasRecebidas.CobrarTaxaBol_Vrec
+            objInfo.CobrarTaxaBol_Vrec = Me.CobrarTaxaBol_Vrec
 
-            objInfo.DataCad_Vrec = _VendasRecebidas.DataCad_Vrec
+            objInfo.DataCad_Vrec = Me.DataCad_Vrec
 
-            objInfo.AlmoxCentral_Vrec = _VendasRecebidas.AlmoxCentral_Vrec
+            objInfo.AlmoxCentral_Vrec = Me.AlmoxCentral_Vrec
 
-            objInfo.ObraFiscal_Vrec = _VendasRecebidas.ObraFiscal_Vrec
+            objInfo.ObraFiscal_Vrec = Me.ObraFiscal_Vrec
 
-            objInfo.TipoVenda_VRec = _VendasRecebidas.TipoVenda_VRec
+            objInfo.TipoVenda_VRec = Me.TipoVenda_VRec
 
-            objInfo.DiaRepasse_VRec = _VendasRecebidas.DiaRepasse_VRec
+            objInfo.DiaRepasse_VRec = Me.DiaRepasse_VRec
 
-            objInfo.ValProvisaoCurto_Vrec = _VendasRecebidas.ValProvisaoCurto_Vrec
+            objInfo.ValProvisaoCurto_Vrec = Me.ValProvisaoCurto_Vrec
 
-            objInfo.ValProvisaoLongo_VRec = _VendasRecebidas.ValProvisaoLongo_VRec
+            objInfo.ValProvisaoLongo_VRec = Me.ValProvisaoLongo_VRec
 
             If IsColumnNull("CapProvisaoCurto_Vrec") Then
                 SetColumnNull("CapProvisaoCurto_Vrec")
             Else
-                objInfo.CapProvisaoCurto_Vrec = _VendasRecebidas.CapProvisaoCurto_Vrec
+                objInfo.CapProvisaoCurto_Vrec = Me.CapProvisaoCurto_Vrec
 
             End If
 
             If IsColumnNull("CapProvisaoLongo_Vrec") Then
                 SetColumnNull("CapProvisaoLongo_Vrec")
             Else
-                objInfo.CapProvisaoLongo_Vrec = _VendasRecebidas.CapProvisaoLongo_Vrec
+                objInfo.CapProvisaoLongo_Vrec = Me.CapProvisaoLongo_Vrec
 
             End If
 
             ' These three flags are copied with no null check.
-            objInfo.CarenciaAtrasoCorrecao_Vrec = _VendasRecebidas.CarenciaAtrasoCorrecao_Vrec
+            objInfo.CarenciaAtrasoCorrecao_Vrec = Me.CarenciaAtrasoCorrecao_Vrec
 
-            objInfo.AntecipaCorrecao_Vrec = _VendasRecebidas.AntecipaCorrecao_Vrec
+            objInfo.AntecipaCorrecao_Vrec = Me.AntecipaCorrecao_Vrec
 
-            objInfo.CobrarJurosRecPosChave_Vrec = _VendasRecebidas.CobrarJurosRecPosChave_Vrec
+            objInfo.CobrarJurosRecPosChave_Vrec = Me.CobrarJurosRecPosChave_Vrec
 
             If IsColumnNull("DataIniContrato_Vrec") Then
                 SetColumnNull("DataIniContrato_Vrec")
             Else
-                objInfo.DataIniContrato_Vrec = _VendasRecebidas.DataIniContrato_Vrec
+                objInfo.DataIniContrato_Vrec = Me.DataIniContrato_Vrec
 
             End If
 
             If IsColumnNull("DataFimContrato_Vrec") Then
                 SetColumnNull("DataFimContrato_Vrec")
             Else
-                objInfo.DataFimContrato_Vrec = _VendasRecebidas.DataFimContrato_Vrec
+                objInfo.DataFimContrato_Vrec = Me.DataFimContrato_Vrec
 
             End If
 
             ' TipoFianca_vrec is read unconditionally, while the fiança text, date and value
             ' columns after it are null-checked.
-            objInfo.TipoFianca_vrec = _VendasRecebidas.TipoFianca_vrec
+            objInfo.TipoFianca_vrec = Me.TipoFianca_vrec
 
             If IsColumnNull("Txt1Fianca_vrec") Then
                 SetColumnNull("Txt1Fianca_vrec")
             Else
-                objInfo.Txt1Fianca_vrec = _VendasRecebidas.Txt1Fianca_vrec
+                objInfo.Txt1Fianca_vrec = Me.Txt1Fianca_vrec
 
             End If
 
             If IsColumnNull("Txt2Fianca_vrec") Then
                 SetColumnNull("Txt2Fianca_vrec")
             Else
-                objInfo.Txt2Fianca_vrec = _VendasRecebidas.Txt2Fianca_vrec
+                objInfo.Txt2Fianca_vrec = Me.Txt2Fianca_vrec
 
             End If
 
             If IsColumnNull("Txt3Fianca_vrec") Then
                 SetColumnNull("Txt3Fianca_vrec")
             Else
-                objInfo.Txt3Fianca_vrec = _VendasRecebidas.Txt3Fianca_vrec
+                objInfo.Txt3Fianca_vrec = Me.Txt3Fianca_vrec
 
             End If
 
             If IsColumnNull("DataFianca_vrec") Then
                 SetColumnNull("DataFianca_vrec")
             Else
-                objInfo.DataFianca_vrec = _VendasRecebidas.DataFianca_vrec
+                objInfo.DataFianca_vrec = Me.DataFianca_vrec
 
             End If
 
             If IsColumnNull("ValFianca_vrec") Then
                 SetColumnNull("ValFianca_vrec")
             Else
-                objInfo.ValFianca_vrec = _VendasRecebidas.ValFianca_vrec
+                objInfo.ValFianca_vrec = Me.ValFianca_vrec
 
             End If
 
             If IsColumnNull("NomeSegIncendio_vrec") Then
                 SetColumnNull("NomeSegIncendio_vrec")
             Else
-                objInfo.NomeSegIncendio_vrec = _VendasRecebidas.NomeSegIncendio_vrec
+                objInfo.NomeSegIncendio_vrec = Me.NomeSegIncendio_vrec
 
             End If
 
             If IsColumnNull("ApoliceSegIncendio_vrec") Then
                 SetColumnNull("ApoliceSegIncendio_vrec")
             Else
-                objInfo.ApoliceSegIncendio_vrec = _VendasRecebidas.ApoliceSegIncendio_vrec
+                objInfo.ApoliceSegIncendio_vrec = Me.ApoliceSegIncendio_vrec
 
             End If
 
             If IsColumnNull("ValSegIncendio_vrec") Then
                 SetColumnNull("ValSegIncendio_vrec")
             Else
-                objInfo.ValSegIncendio_vrec = _VendasRecebidas.ValSegIncendio_vrec
+                objInfo.ValSegIncendio_vrec = Me.ValSegIncendio_vrec
 
             End If
 
             If IsColumnNull("DataVencSegIncendio_vrec") Then
                 SetColumnNull("DataVencSegIncendio_vrec")
             Else
-                objInfo.DataVencSegIncendio_vrec = _VendasRecebidas.DataVencSegIncendio_vrec
+                objInfo.DataVencSegIncendio_vrec = Me.DataVencSegIncendio_vrec
 
             End If
 
             ' These three columns are copied with no null check, whereas
             ' PeriodoMesReajuste_vrec below is null-checked.
-            objInfo.MultaFracionada_Vrec = _VendasRecebidas.MultaFracionada_Vrec
+            objInfo.MultaFracionada_Vrec = Me.MultaFracionada_Vrec
 
-            objInfo.AntecipaJurosLinear_vrec = _VendasRecebidas.AntecipaJurosLinear_vrec
+            objInfo.AntecipaJurosLinear_vrec = Me.AntecipaJurosLinear_vrec
 
-            objInfo.ValDescontoImposto_vrec = _VendasRecebidas.ValDescontoImposto_vrec
+            objInfo.ValDescontoImposto_vrec = Me.ValDescontoImposto_vrec
 
             If IsColumnNull("PeriodoMesReajuste_vrec") Then
                 SetColumnNull("PeriodoMesReajuste_vrec")
             Else
-                objInfo.PeriodoMesReajuste_vrec = _VendasRecebidas.PeriodoMesReajuste_vrec
+                objInfo.PeriodoMesReajuste_vrec = Me.PeriodoMesReajuste_vrec
 
             End If
 
             If IsColumnNull("HistLanc_vrec") Then
                 SetColumnNull("HistLanc_vrec")
             Else
-                objInfo.HistLanc_vrec = _VendasRecebidas.HistLanc_vrec
+                objInfo.HistLanc_vrec = Me.HistLanc_vrec
 
             End If
 
             If IsColumnNull("HistLancRec_vrec") Then
                 SetColumnNull("HistLancRec_vrec")
             Else
-                objInfo.HistLancRec_vrec = _VendasRecebidas.HistLancRec_vrec
+                objInfo.HistLancRec_vrec = Me.HistLancRec_vrec
 
             End If
 
             If IsColumnNull("HistLancJurosCorrecao_vrec") Then
                 SetColumnNull("HistLancJurosCorrecao_vrec")
             Else
-                objInfo.HistLancJurosCorrecao_vrec = _VendasRecebidas.HistLancJurosCorrecao_vrec
+                objInfo.HistLancJurosCorrecao_vrec = Me.HistLancJurosCorrecao_vrec
 
             End If
 
             ' The five flags up to CorrecaoAtrasoPerson_vrec are copied with no null check.
-            objInfo.ZerarCorrecaoNegativa_vrec = _VendasRecebidas.ZerarCorrecaoNegativa_vrec
+            objInfo.ZerarCorrecaoNegativa_vrec = Me.ZerarCorrecaoNegativa_vrec
 
-            objInfo.JuroAtrasoMensal_vrec = _VendasRecebidas.JuroAtrasoMensal_vrec
+            objInfo.JuroAtrasoMensal_vrec = Me.JuroAtrasoMensal_vrec
 
-            objInfo.CorrecaoCrescente_VRec = _VendasRecebidas.CorrecaoCrescente_VRec
+            objInfo.CorrecaoCrescente_VRec = Me.CorrecaoCrescente_VRec
 
-            objInfo.SPEDPisCofins_vrec = _VendasRecebidas.SPEDPisCofins_vrec
+            objInfo.SPEDPisCofins_vrec = Me.SPEDPisCofins_vrec
 
-            objInfo.CorrecaoAtrasoPerson_vrec = _VendasRecebidas.CorrecaoAtrasoPerson_vrec
+            objInfo.CorrecaoAtrasoPerson_vrec = Me.CorrecaoAtrasoPerson_vrec
 
             If IsColumnNull("ContratoCEF_vrec") Then
                 SetColumnNull("ContratoCEF_vrec")
             Else
-                objInfo.ContratoCEF_vrec = _VendasRecebidas.ContratoCEF_vrec
+                objInfo.ContratoCEF_vrec = Me.ContratoCEF_vrec
 
             End If
 
             ' Atividade_vrec and the four provision value columns are copied with no null
             ' check. Only the Cap provision account columns below are null-checked.
-            objInfo.Atividade_vrec = _VendasRecebidas.Atividade_vrec
+            objInfo.Atividade_vrec = Me.Atividade_vrec
 
-            objInfo.ValProvisaoCurtoBaixa_vrec = _VendasRecebidas.ValProvisaoCurtoBaixa_vrec
+            objInfo.ValProvisaoCurtoBaixa_vrec = Me.ValProvisaoCurtoBaixa_vrec
 
-            objInfo.ValProvisaoLongoBaixa_vrec = _VendasRecebidas.ValProvisaoLongoBaixa_vrec
+            objInfo.ValProvisaoLongoBaixa_vrec = Me.ValProvisaoLongoBaixa_vrec
 
-            objInfo.ValProvisaoCurtoCessao_vrec = _VendasRecebidas.ValProvisaoCurtoCessao_vrec
+            objInfo.ValProvisaoCurtoCessao_vrec = Me.ValProvisaoCurtoCessao_vrec
 
-            objInfo.ValProvisaoLongoCessao_vrec = _VendasRecebidas.ValProvisaoLongoCessao_vrec
+            objInfo.ValProvisaoLongoCessao_vrec = Me.ValProvisaoLongoCessao_vrec
 
             If IsColumnNull("CapProvisaoCurtoBaixa_vrec") Then
                 SetColumnNull("CapProvisaoCurtoBaixa_vrec")
             Else
-                objInfo.CapProvisaoCurtoBaixa_vrec = _VendasRecebidas.CapProvisaoCurtoBaixa_vrec
+                objInfo.CapProvisaoCurtoBaixa_vrec = Me.CapProvisaoCurtoBaixa_vrec
 
             End If
 
             If IsColumnNull("CapProvisaoLongoBaixa_vrec") Then
                 SetColumnNull("CapProvisaoLongoBaixa_vrec")
             Else
-                objInfo.CapProvisaoLongoBaixa_vrec = _VendasRecebidas.CapProvisaoLongoBaixa_vrec
+                objInfo.CapProvisaoLongoBaixa_vrec = Me.CapProvisaoLongoBaixa_vrec
 
             End If
 
             If IsColumnNull("HistLancBaixaProvisao_vrec") Then
                 SetColumnNull("HistLancBaixaProvisao_vrec")
             Else
-                objInfo.HistLancBaixaProvisao_vrec = _VendasRecebidas.HistLancBaixaProvisao_vrec
+                objInfo.HistLancBaixaProvisao_vrec = Me.HistLancBaixaProvisao_vrec
 
             End If
 
             ' The run up to RET_vrec is copied with no null check, whereas NumRet_vrec and
             ' NumCsf_vrec after it are null-checked.
-            objInfo.Validador_vrec = _VendasRecebidas.Validador_vrec
+            objInfo.Validador_vrec = Me.Validador_vrec
 
-            objInfo.JurosAnual_vrec = _VendasRecebidas.JurosAnual_vrec
+            objInfo.JurosAnual_vrec = Me.JurosAnual_vrec
 
-            objInfo.PeriodoMesJuros_vrec = _VendasRecebidas.PeriodoMesJuros_vrec
+            objInfo.PeriodoMesJuros_vrec = Me.PeriodoMesJuros_vrec
 
-            objInfo.ValPrestServico_vrec = _VendasRecebidas.ValPrestServico_vrec
+            objInfo.ValPrestServico_vrec = Me.ValPrestServico_vrec
 
-            objInfo.AnteciparCorrecaoProxPer_vrec = _VendasRecebidas.AnteciparCorrecaoProxPer_vrec
+            objInfo.AnteciparCorrecaoProxPer_vrec = Me.AnteciparCorrecaoProxPer_vrec
 
-            objInfo.RET_vrec = _VendasRecebidas.RET_vrec
+            objInfo.RET_vrec = Me.RET_vrec
 
             If IsColumnNull("NumRet_vrec") Then
                 SetColumnNull("NumRet_vrec")
             Else
-                objInfo.NumRet_vrec = _VendasRecebidas.NumRet_vrec
+                objInfo.NumRet_vrec = Me.NumRet_vrec
 
             End If
 
             If IsColumnNull("NumCsf_vrec") Then
                 SetColumnNull("NumCsf_vrec")
             Else
-                objInfo.NumCsf_vrec = _VendasRecebidas.NumCsf_vrec
+                objInfo.NumCsf_vrec = Me.NumCsf_vrec
 
             End If
 
             ' The last column is copied with no null check.
-            objInfo.UtilizarDescUltimaParc_vrec = _VendasRecebidas.UtilizarDescUltimaParc_vrec
+            objInfo.UtilizarDescUltimaParc_vrec = Me.UtilizarDescUltimaParc_vrec
 
         End If
 

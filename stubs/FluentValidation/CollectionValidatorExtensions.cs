@@ -10,16 +10,20 @@ namespace FluentValidation
 {
     public static class CollectionValidatorExtensions
     {
-        public static IRuleBuilderOptions<T, TCollection> SetCollectionValidator<T, TCollection, TElement>(this IRuleBuilder<T, TCollection> ruleBuilder, IValidator<TElement> validator)
-            where TCollection : IEnumerable<TElement>
+        public static IRuleBuilderOptions<T, IEnumerable<TElement>> SetCollectionValidator<T, TElement>(this IRuleBuilder<T, IEnumerable<TElement>> ruleBuilder, IValidator<TElement> validator)
         {
             return ruleBuilder.SetValidator(new CollectionElementsValidator<T, TElement>(root => validator));
         }
 
-        public static IRuleBuilderOptions<T, TCollection> SetCollectionValidator<T, TCollection, TElement>(this IRuleBuilder<T, TCollection> ruleBuilder, Func<T, IValidator<TElement>> validatorProvider)
-            where TCollection : IEnumerable<TElement>
+        public static IRuleBuilderOptions<T, IEnumerable<TElement>> SetCollectionValidator<T, TElement>(this IRuleBuilder<T, IEnumerable<TElement>> ruleBuilder, Func<T, IValidator<TElement>> validatorProvider)
         {
             return ruleBuilder.SetValidator(new CollectionElementsValidator<T, TElement>(validatorProvider));
+        }
+
+        // Called with the element type named, SetCollectionValidator(Of TElement)(validator).
+        public static IRuleBuilderOptions<T, IEnumerable<object>> SetCollectionValidator<T, TElement>(this IRuleBuilder<T, IEnumerable<object>> ruleBuilder, IValidator<TElement> validator)
+        {
+            return ruleBuilder.SetValidator(new CollectionElementsValidator<T, TElement>(root => validator));
         }
     }
 

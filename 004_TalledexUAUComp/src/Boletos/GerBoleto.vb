@@ -23,7 +23,7 @@ Namespace Boletos
         Private Const CONFIGURACAOCFG_BOLETOSENHA_FORMATONOME As String = "WFormatoSenhaBoletoNome"
         Private Const CONFIGURACAOCFG_BOLETOSENHA_FORMATOCPF As String = "WFormatoSenhaBoletoCpf"
 
-        Public Sub Dispose() Implements IDisposable.Dispose
+        Public Overloads Sub Dispose() Implements IDisposable.Dispose
             Dispose(True)
             GC.SuppressFinalize(Me)
         End Sub

@@ -270,7 +270,7 @@ Namespace wsMedicao
 
                 ' The status code is passed separately even though it is also on response. Both
                 ' arguments come from the same response object.
-                Return Models.WebApiException.CriarResultadoExecucao(response.StatusCode, response)
+                Return WebApiException.CriarResultadoExecucao(response.StatusCode, response)
             Catch ex As Exception
                 Throw
             End Try
@@ -298,7 +298,7 @@ Namespace wsMedicao
 
                 response = req.Execute(Me)
 
-                Return Models.WebApiException.CriarResultadoExecucao(response.StatusCode, response)
+                Return WebApiException.CriarResultadoExecucao(response.StatusCode, response)
             Catch ex As Exception
                 Throw
             End Try
@@ -330,7 +330,7 @@ Namespace wsMedicao
 
                 response = req.Execute(Me)
 
-                Return Models.WebApiException.CriarResultadoExecucao(response.StatusCode, response)
+                Return WebApiException.CriarResultadoExecucao(response.StatusCode, response)
             Catch ex As Exception
                 Throw
             End Try
@@ -357,7 +357,7 @@ Namespace wsMedicao
 
                 response = req.Execute(Me)
 
-                Return Models.WebApiException.CriarResultadoExecucao(response.StatusCode, response)
+                Return WebApiException.CriarResultadoExecucao(response.StatusCode, response)
             Catch ex As Exception
                 Throw
             End Try
@@ -386,7 +386,7 @@ Namespace wsMedicao
 
                 response = req.Execute(Me)
 
-                Return Models.WebApiException.CriarResultadoExecucao(response.StatusCode, response)
+                Return WebApiException.CriarResultadoExecucao(response.StatusCode, response)
             Catch ex As Exception
                 Throw
             End Try
@@ -419,7 +419,7 @@ Namespace wsMedicao
 
                 response = req.Execute(Me)
 
-                Return Models.WebApiException.CriarResultadoExecucao(response.StatusCode, response)
+                Return WebApiException.CriarResultadoExecucao(response.StatusCode, response)
             Catch ex As Exception
                 Throw
             End Try
@@ -444,7 +444,7 @@ Namespace wsMedicao
 
                 response = req.Execute(Me)
 
-                Return Models.WebApiException.CriarResultadoExecucao(response.StatusCode, response)
+                Return WebApiException.CriarResultadoExecucao(response.StatusCode, response)
             Catch ex As Exception
                 Throw
             End Try
@@ -558,7 +558,7 @@ Namespace wsMedicao
 
                 response = req.Execute(Me)
 
-                Return Models.WebApiException.CriarResultadoExecucao(response.StatusCode, response)
+                Return WebApiException.CriarResultadoExecucao(response.StatusCode, response)
             Catch ex As Exception
                 Throw
             End Try
@@ -639,7 +639,7 @@ Namespace wsMedicao
 
                 response = req.Execute(Me)
 
-                Return Models.WebApiException.CriarResultadoExecucao(response.StatusCode, response)
+                Return WebApiException.CriarResultadoExecucao(response.StatusCode, response)
             Catch ex As Exception
                 Throw
             End Try
@@ -1056,7 +1056,7 @@ Namespace wsMedicao
 
                 response = req.Execute(Me)
 
-                Return Models.WebApiException.CriarResultadoExecucao(response.StatusCode, response)
+                Return WebApiException.CriarResultadoExecucao(response.StatusCode, response)
             Catch ex As Exception
                 Throw
             End Try
@@ -1078,7 +1078,7 @@ Namespace wsMedicao
 
                 response = req.Execute(Me)
 
-                Return Models.WebApiException.CriarResultadoExecucao(response.StatusCode, response)
+                Return WebApiException.CriarResultadoExecucao(response.StatusCode, response)
             Catch ex As Exception
                 Throw
             End Try
@@ -1100,7 +1100,7 @@ Namespace wsMedicao
 
                 response = req.Execute(Me)
 
-                Return Models.WebApiException.CriarResultadoExecucao(response.StatusCode, response)
+                Return WebApiException.CriarResultadoExecucao(response.StatusCode, response)
             Catch ex As Exception
                 Throw
             End Try
@@ -1130,7 +1130,7 @@ Namespace wsMedicao
 
                 response = req.Execute(Me)
 
-                Return Models.WebApiException.CriarResultadoExecucao(response.StatusCode, response)
+                Return WebApiException.CriarResultadoExecucao(response.StatusCode, response)
             Catch ex As Exception
                 Throw
             End Try
@@ -1266,7 +1266,7 @@ Namespace wsMedicao
                 AddJsonBody(request)
 
                 response = req.Execute(Me)
-                Return Models.WebApiException.CriarResultadoExecucao(response.StatusCode, response)
+                Return WebApiException.CriarResultadoExecucao(response.StatusCode, response)
             Catch ex As Exception
                 Throw
             End Try
@@ -1323,7 +1323,7 @@ Namespace wsMedicao
 
                 response = req.Execute(Me)
 
-                Return Models.WebApiException.CriarResultadoExecucao(response.StatusCode, response)
+                Return WebApiException.CriarResultadoExecucao(response.StatusCode, response)
             Catch ex As Exception
                 Throw
             End Try
@@ -1349,7 +1349,7 @@ Namespace wsMedicao
 
                 response = req.Execute(Me)
 
-                Return Models.WebApiException.CriarResultadoExecucao(response.StatusCode, response)
+                Return WebApiException.CriarResultadoExecucao(response.StatusCode, response)
             Catch ex As Exception
                 Throw
             End Try
@@ -1369,7 +1369,7 @@ Namespace wsMedicao
 
                 response = req.Execute(Me)
 
-                Return Models.WebApiException.CriarResultadoExecucao(response.StatusCode, response)
+                Return WebApiException.CriarResultadoExecucao(response.StatusCode, response)
             Catch ex As Exception
                 Throw
             End Try
@@ -1451,7 +1451,7 @@ Namespace wsMedicao
 
                 response = req.Execute(Me)
 
-                Return Models.WebApiException.CriarResultadoExecucao(response.StatusCode, response)
+                Return WebApiException.CriarResultadoExecucao(response.StatusCode, response)
             Catch ex As Exception
                 Throw
             End Try
@@ -1504,7 +1504,7 @@ Namespace wsMedicao
 
                 response = req.Execute(Me)
 
-                Return Models.WebApiException.CriarResultadoExecucao(response.StatusCode, response)
+                Return WebApiException.CriarResultadoExecucao(response.StatusCode, response)
             Catch ex As Exception
                 Throw
             End Try

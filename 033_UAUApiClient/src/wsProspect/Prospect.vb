@@ -1256,7 +1256,7 @@ Public Class Prospect
             response = req.Execute(Me)
 
             If response.StatusCode = Net.HttpStatusCode.OK Then
-                Return JsonConvert.DeserializeObject(Of ResultadoExecucao)(response.Content)
+                Return JsonConvert.DeserializeObject(Of UAUApi.Models.ResultadoExecucao)(response.Content)
             Else
                 Throw WebApiException.CriarException(response)
             End If

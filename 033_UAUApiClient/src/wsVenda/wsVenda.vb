@@ -339,7 +339,7 @@ Public Class wsVenda
         Dim response As RestResponse = Nothing
         Try
             Me.Resource = "Venda\BuscaParcRenegWeb"
-            Dim req_body As New Venda.BuscaParcRenegWebRequest
+            Dim req_body As New Models.Venda.BuscaParcRenegWebRequest
 
             req_body.empresa = empresa
             req_body.obra = obra
@@ -712,12 +712,12 @@ Public Class wsVenda
         End Try
     End Function
 
-    Public Function ImportacaoParcelasDeCustas(ByVal Custas As List(Of Venda.CustaRequest)) As String
+    Public Function ImportacaoParcelasDeCustas(ByVal Custas As List(Of Models.Venda.CustaRequest)) As String
         Dim response As RestResponse = Nothing
         Try
             Me.Resource = "Venda\ImportacaoParcelasDeCustas"
 
-            Dim req_body As New Venda.ParcelasDeCustaRequest
+            Dim req_body As New Models.Venda.ParcelasDeCustaRequest
             req_body.custas = Custas
             Me.AddJsonBody(req_body)
 

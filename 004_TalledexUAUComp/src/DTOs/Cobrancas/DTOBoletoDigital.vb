@@ -84,11 +84,7 @@ Namespace DTOs.Cobrancas
                 _urlWebhook = value
             End Set
         End Property
-        ''' <summary>
-        ''' CodigoCliente, CodigoEmpresa and PadraoCobranca are not part of IBoletoGenericoDto. Code
-        ''' that reads the slip only through that interface cannot see them.
-        ''' </summary>
-        Public Property CodigoCliente As Integer
+        Public Property CodigoCliente As Integer Implements IBoletoGenericoDto.CodigoCliente
             Get
                 Return _codigoCliente
             End Get
@@ -96,7 +92,7 @@ Namespace DTOs.Cobrancas
                 _codigoCliente = value
             End Set
         End Property
-        Public Property CodigoEmpresa As Integer
+        Public Property CodigoEmpresa As Integer Implements IBoletoGenericoDto.CodigoEmpresa
             Get
                 Return _codigoEmpresa
             End Get
@@ -104,7 +100,7 @@ Namespace DTOs.Cobrancas
                 _codigoEmpresa = value
             End Set
         End Property
-        Public Property PadraoCobranca As Integer
+        Public Property PadraoCobranca As Integer Implements IBoletoGenericoDto.PadraoCobranca
             Get
                 Return _padraoCobranca
             End Get

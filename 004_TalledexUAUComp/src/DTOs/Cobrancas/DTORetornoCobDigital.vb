@@ -166,9 +166,9 @@ Namespace DTOs.Cobrancas
             Return VarReturn
 
         End Function
-        Public Property slipId As String Implements IDTOConsultaCobBoletoDigital.slipId
-        Public Property correlationId As String Implements IDTOConsultaCobBoletoDigital.correlationId
-        Public Property externalId As String Implements IDTOConsultaCobBoletoDigital.externalId
+        Public Property slipId As String
+        Public Property correlationId As String
+        Public Property externalId As String
 
     End Class
 End Namespace

@@ -9,6 +9,12 @@ Namespace UAU.DAL
 Public Class Info
 
     ''' <summary>
+    ''' True once the object was read from a row of the database (the InfoBuilders set it). A
+    ''' field, not a property, so that Equals, which walks the properties, leaves it out.
+    ''' </summary>
+    Public Exists As Boolean
+
+    ''' <summary>
     ''' Looks up the private instance field named "_" plus the column name, ignoring case; an
     ''' unknown column gives Nothing, and every caller then throws on it.
     ''' </summary>

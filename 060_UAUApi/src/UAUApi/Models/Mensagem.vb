@@ -12,6 +12,7 @@ Public Class Mensagem
         Confirmacao
         Informativa
         Sucesso
+        Erro
     End Enum
 
     ''' <summary>

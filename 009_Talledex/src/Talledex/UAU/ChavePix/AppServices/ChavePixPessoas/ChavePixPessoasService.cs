@@ -39,7 +39,7 @@ namespace Talledex.UAU.ChavePix.AppServices.ChavePixPessoas
 
             // The message is passed on whether validation succeeds or fails, so callers can show
             // it in both cases.
-            if (!chavePixService.ValidarPermissoes(tipoPermissao, ref msgRetorno))
+            if (!chavePixService.ValidarPermissoes(tipoPermissao, out msgRetorno))
             {
                 mensagemRetorno = msgRetorno;
                 return false;
@@ -100,7 +100,7 @@ namespace Talledex.UAU.ChavePix.AppServices.ChavePixPessoas
             // layer never receives the caller's instance.
             var dtoRequest = ObterDadosRequest(dadosChavePix);
 
-            if (!chavePixService.InserirChavePix(dtoRequest, ref msgRetorno))
+            if (!chavePixService.InserirChavePix(dtoRequest, out msgRetorno))
             {
                 mensagemRetorno = msgRetorno;
                 return false;
@@ -124,7 +124,7 @@ namespace Talledex.UAU.ChavePix.AppServices.ChavePixPessoas
             // send all five fields.
             var dtoRequest = ObterDadosRequest(dadosChavePix);
 
-            if (!chavePixService.AtualizarChavePix(dtoRequest, ref msgRetorno))
+            if (!chavePixService.AtualizarChavePix(dtoRequest, out msgRetorno))
             {
                 mensagemRetorno = msgRetorno;
                 return false;
@@ -147,7 +147,7 @@ namespace Talledex.UAU.ChavePix.AppServices.ChavePixPessoas
             string msgRetorno = "";
 
             // The key is identified by the combination of tax number, key value and key type.
-            if (!chavePixService.RemoverChavePix(cpfCnpj, chavePix, tipoChavePix, ref msgRetorno))
+            if (!chavePixService.RemoverChavePix(cpfCnpj, chavePix, tipoChavePix, out msgRetorno))
             {
                 mensagemRetorno = msgRetorno;
                 return false;

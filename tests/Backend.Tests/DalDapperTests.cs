@@ -1,0 +1,89 @@
+// Tests of the table mapping of Talledex.UAU.Dal.Dapper (080) on the SQL Server stand-in, with the entity
+// classes of 074: insert then get with an explicit and with an identity key, and an update of one column.
+using System.Data.SqlClient;
+using Talledex.UAU.Dal.Dapper.Extensions;
+using Talledex.UAU.Dal.Entity.Models;
+using Xunit;
+
+namespace Backend.Tests
+{
+    [Collection("SqlServerStandIn")]
+    public class DalDapperTests
+    {
+        private readonly SqlServerStandInFixture _db;
+
+        public DalDapperTests(SqlServerStandInFixture db)
+        {
+            _db = db;
+            DalTables.Create(db);
+        }
+
+        [Fact]
+        public void InsertThenGetWithAnExplicitKeyGivesTheRowBack()
+        {
+            using (var c = _db.Open())
+            {
+                c.Insert(new CategoriasDeMovFin { Codigo_cmf = "01.02", Desc_cmf = "Água", AtInat_cmf = 1, Anexos_cmf = null });
+                var row = c.Get<CategoriasDeMovFin>("01.02");
+                Assert.Equal("Água", row.Desc_cmf);
+                Assert.Equal(1, row.AtInat_cmf);
+                Assert.Null(row.Anexos_cmf);
+                Assert.Null(c.Get<CategoriasDeMovFin>("09.99"));
+            }
+        }
+
+        [Fact]
+        public void InsertWithAnIdentityKeyWritesTheNewKeyBackAndGetFindsIt()
+        {
+            using (var c = _db.Open())
+            {
+                var first = new ArquivoCategoria { Nome_arc = "Contratos", NumGru_arc = 3 };
+                var second = new ArquivoCategoria { Nome_arc = "Plantas", NumGru_arc = 4 };
+                long id = c.Insert(first);
+                c.Insert(second);
+                Assert.Equal(id, first.Num_arc);
+                Assert.Equal(first.Num_arc + 1, second.Num_arc);
+                Assert.Equal("Plantas", c.Get<ArquivoCategoria>(second.Num_arc).Nome_arc);
+            }
+        }
+
+        [Fact]
+        public void UpdateChangesTheColumnOfThatRowOnly()
+        {
+            using (var c = _db.Open())
+            using (var t = c.BeginTransaction())
+            {
+                c.Insert(new CategoriasDeMovFin { Codigo_cmf = "03.01", Desc_cmf = "Luz", AtInat_cmf = 1 }, t);
+                c.Insert(new CategoriasDeMovFin { Codigo_cmf = "03.02", Desc_cmf = "Gás", AtInat_cmf = 1 }, t);
+                var row = c.Get<CategoriasDeMovFin>("03.01", t);
+                row.Desc_cmf = "Energia";
+                Assert.Equal(1, c.Update(row, t));
+                t.Commit();
+            }
+            using (var c = _db.Open())
+            {
+                Assert.Equal("Energia", c.Get<CategoriasDeMovFin>("03.01").Desc_cmf);
+                Assert.Equal("Gás", c.Get<CategoriasDeMovFin>("03.02").Desc_cmf);
+            }
+        }
+    }
+
+    /// <summary>The tables of the data layer tests, created once on the stand-in.</summary>
+    internal static class DalTables
+    {
+        private static bool _created;
+
+        public static void Create(SqlServerStandInFixture db)
+        {
+            if (_created) return;
+            using (var c = db.Open())
+            using (var cmd = new SqlCommand(
+                "CREATE TABLE [CategoriasDeMovFin] ([Codigo_cmf] VARCHAR(20) NOT NULL PRIMARY KEY, [Desc_cmf] VARCHAR(60) NOT NULL, [AtInat_cmf] TINYINT NOT NULL, [Anexos_cmf] TINYINT NULL)\n" +
+                "CREATE TABLE [ArquivoCategoria] ([Num_arc] INT IDENTITY(1,1) NOT NULL PRIMARY KEY, [Nome_arc] VARCHAR(60) NOT NULL, [NumGru_arc] INT NOT NULL)\n" +
+                "CREATE TABLE [Parcelas] ([Tipo_par] VARCHAR(2) NOT NULL PRIMARY KEY, [Descricao_par] VARCHAR(60) NULL, [AtInat_par] TINYINT NOT NULL)\n" +
+                "INSERT INTO Parcelas VALUES ('E', 'Entrada', 1)", c))
+                cmd.ExecuteNonQuery();
+            _created = true;
+        }
+    }
+}

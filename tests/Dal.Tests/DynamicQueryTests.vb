@@ -1,0 +1,74 @@
+' Tests of the SELECT that DynamicQuery (026) builds through the table class ConfigCadObrigatorio of 078:
+' a where with several operators, a join and an aggregate, as text and parameters, and run on the stand-in.
+Imports Talledex.UAU.DAL
+
+
+<Collection("SqlServerStandIn")>
+Public Class DynamicQueryTests
+    Private ReadOnly _db As SqlServerStandInFixture
+
+    Public Sub New(ByVal db As SqlServerStandInFixture)
+        _db = db
+        DalSchema.Create(db)
+    End Sub
+
+    <Fact>
+    Public Sub WhereWithSeveralOperatorsSendsEachValueAsAParameter()
+        Dim e As New ConfigCadObrigatorio()
+        e.Where.Processo_Obrig.Value = 2
+        e.Where.Processo_Obrig.Operator = WhereParameter.Operand.GreaterThanOrEqual
+        e.Where.Tabela_Obrig.Value = "Pes%"
+        e.Where.Tabela_Obrig.Operator = WhereParameter.Operand.Like_
+        e.Where.Extensao_Obrig.Operator = WhereParameter.Operand.IsNull
+        e.Where.Anexos_Obrig.Value = "1, 3"
+        e.Where.Anexos_Obrig.Operator = WhereParameter.Operand.In_
+        e.Where.Anexos_Obrig.Conjuction = WhereParameter.Conj.OR_
+
+        Assert.Equal("SELECT * FROM [ConfigCadObrigatorio] WHERE [Processo_Obrig] >= @Processo_Obrig_w0 AND [Tabela_Obrig] LIKE @Tabela_Obrig_w1" &
+                     " AND [Extensao_Obrig] IS NULL OR [Anexos_Obrig] IN (@Anexos_Obrig_w2, @Anexos_Obrig_w3)", e.Query.GenerateSQL())
+        Assert.Equal({"@Processo_Obrig_w0=2", "@Tabela_Obrig_w1=Pes%", "@Anexos_Obrig_w2=1", "@Anexos_Obrig_w3=3"},
+                     e.Query.QueryParameters.Select(Function(p) p.Name & "=" & CStr(p.Value)).ToArray())
+    End Sub
+
+    <Fact>
+    Public Sub WhereLoadsOnlyTheRowsItSelects()
+        Dim e As New ConfigCadObrigatorio()
+        e.Where.Processo_Obrig.Value = 7
+        e.Where.Tabela_Obrig.Value = "Pes%"
+        e.Where.Tabela_Obrig.Operator = WhereParameter.Operand.Like_
+        Assert.True(e.Query.Load())
+        Assert.Equal(1, e.RowCount)
+        Assert.Equal("Pessoas", e.Tabela_Obrig)
+    End Sub
+
+    <Fact>
+    Public Sub JoinQualifiesTheColumnsAndJoinsOnTheJoinColumn()
+        Dim e As New ConfigCadObrigatorio()
+        e.Query.AddResultColumn("Tabela_Obrig")
+        e.Joins.Add("ProcessosObrig", "P", JoinParameter.enumJoinType.LeftJoin)
+        e.Joins("P").Processo_Obrig.JoinColumn = "Num_proc"
+        e.Joins("P").AddResultColumn("Desc_proc")
+        e.Where.Tabela_Obrig.Value = "Obras"
+
+        Assert.Equal("SELECT [ConfigCadObrigatorio].[Tabela_Obrig], [P].[Desc_proc] FROM [ConfigCadObrigatorio]" &
+                     " LEFT JOIN [ProcessosObrig] AS [P] ON [ConfigCadObrigatorio].[Processo_Obrig] = [P].[Num_proc]" &
+                     " WHERE [ConfigCadObrigatorio].[Tabela_Obrig] = @Tabela_Obrig_w0", e.Query.GenerateSQL())
+        Assert.True(e.Query.Load())
+        Assert.Equal("Compras", e.GetColumn("Desc_proc"))
+    End Sub
+
+    <Fact>
+    Public Sub AggregateSumsPerGroupUnderItsAlias()
+        Dim e As New ConfigCadObrigatorio()
+        e.Query.AddResultColumn("Processo_Obrig")
+        e.Aggregate.Anexos_Obrig.Function = AggregateParameter.Func.Sum
+        e.Aggregate.Anexos_Obrig.Alias = "Total"
+        e.Query.AddGroupBy("Processo_Obrig")
+        e.Where.Processo_Obrig.Value = 7
+
+        Assert.Equal("SELECT [Processo_Obrig], SUM([Anexos_Obrig]) AS [Total] FROM [ConfigCadObrigatorio] WHERE [Processo_Obrig] = @Processo_Obrig_w0 GROUP BY [Processo_Obrig]",
+                     e.Query.GenerateSQL())
+        Assert.True(e.Query.Load())
+        Assert.Equal(5, Convert.ToInt32(e.GetColumn("Total")))
+    End Sub
+End Class
