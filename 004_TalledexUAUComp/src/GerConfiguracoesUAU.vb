@@ -1,11 +1,12 @@
-Imports Talledex.UAU.Repositorio
+Imports System.Collections.Specialized
+Imports System.Text
 Imports Talledex.UAU.DAL
 
 ''' <summary>
 ''' Consulta e grava as configurações do UAU: gerais (ConfigGerais), por empresa (ConfigEmpresas)
 ''' e por usuário (ConfigUsuarios).
 ''' </summary>
-Public Class GerConfiguracoesUAU
+Partial Public Class GerConfiguracoesUAU
     Implements IDisposable
 
 #Region " Enumeradores "
@@ -39,18 +40,37 @@ Public Class GerConfiguracoesUAU
 
 #End Region
 
+#Region " Acesso a dados "
+
+    Private Shared Function Parametro(ByVal nome As String, ByVal tipo As SqlDbType, ByVal tamanho As Integer) As UAUADODB.Parameter
+        Return UAUADODBUtil.CriaADODBAParameter(nome, tipo, tamanho)
+    End Function
+
+    ''' <summary>
+    ''' Executa a consulta e devolve a primeira coluna da primeira linha, ou valorPadrao quando
+    ''' não há linha.
+    ''' </summary>
+    Private Shared Function ConsultarValor(ByVal sql As String, ByVal parametros As ListDictionary, ByVal valorPadrao As String) As String
+        Dim dao As New SqlClientEntity
+        Dim rs As UAUADODB.Recordset = dao.ExecuteSql(sql, parametros)
+        If rs Is Nothing OrElse rs.EOF Then
+            Return valorPadrao
+        End If
+        Return rs.Fields(0).Value & ""
+    End Function
+
+#End Region
+
 #Region " ConfigGerais "
 
     ''' <summary>
     ''' Retorna o valor da configuração geral, ou valorPadrao quando ela não existe.
     ''' </summary>
-    Public Function ConsultarConfigGerais(ByVal item As String, ByVal configuracao As String, Optional ByVal valorPadrao As String = "") As String
-        Using cfgGerais As ConfigGerais = ConsultarConfigGeraisPorChave(item, configuracao)
-            If cfgGerais.RowCount = 0 Then
-                Return valorPadrao
-            End If
-            Return cfgGerais.s_Valor_cfg
-        End Using
+    Public Function ConsultarConfigGerais(ByVal item As String, ByVal configuracao As String, Optional ByVal valorPadrao As Object = "") As String
+        Dim parametros As New ListDictionary
+        parametros.Add(Parametro("@Item_cfg", SqlDbType.VarChar, 20), item)
+        parametros.Add(Parametro("@Configuracao_cfg", SqlDbType.VarChar, 50), configuracao)
+        Return ConsultarValor("SELECT Valor_cfg FROM ConfigGerais WHERE Item_cfg = @Item_cfg AND Configuracao_cfg = @Configuracao_cfg", parametros, valorPadrao & "")
     End Function
 
     Public Function ConsultarConfigGerais(ByVal item As CategoriaConfiguracao, ByVal configuracao As String, Optional ByVal valorPadrao As String = "") As String
@@ -61,31 +81,29 @@ Public Class GerConfiguracoesUAU
         Return ConsultarConfigGerais(item.ToString(), configuracao.ToString(), valorPadrao)
     End Function
 
-    Public Function ConsultarConfigGeraisPorChave(ByVal item As String, ByVal configuracao As String) As ConfigGerais
-        Dim cfgGerais As New ConfigGerais
-        cfgGerais.LoadByPrimaryKey(configuracao, item)
-        Return cfgGerais
-    End Function
-
     ''' <summary>
     ''' Inclui a configuração geral, ou altera o valor da que já existe.
     ''' </summary>
     Public Sub GravarConfigGerais(ByVal item As String, ByVal configuracao As String, ByVal valor As String, Optional ByVal blnTransacao As Boolean = True)
-        Dim info As New ConfigGeraisInfo(item, configuracao, valor)
-        Using cfgGerais As ConfigGerais = ConsultarConfigGeraisPorChave(item, configuracao)
-            If blnTransacao Then TransactionMgr.ThreadTransactionMgr().BeginTransaction()
-            Try
-                If cfgGerais.RowCount = 0 Then
-                    cfgGerais.Insert(info)
-                Else
-                    cfgGerais.Alter(info)
-                End If
-                If blnTransacao Then TransactionMgr.ThreadTransactionMgr().CommitTransaction()
-            Catch ex As Exception
-                If blnTransacao Then TransactionMgr.ThreadTransactionMgr().RollbackTransaction()
-                Throw
-            End Try
-        End Using
+        Dim parametros As New ListDictionary
+        parametros.Add(Parametro("@Item_cfg", SqlDbType.VarChar, 20), item)
+        parametros.Add(Parametro("@Configuracao_cfg", SqlDbType.VarChar, 50), configuracao)
+        parametros.Add(Parametro("@Valor_cfg", SqlDbType.VarChar, 255), valor)
+
+        Dim sql As New StringBuilder
+        sql.Append("IF EXISTS (SELECT 1 FROM ConfigGerais WHERE Item_cfg = @Item_cfg AND Configuracao_cfg = @Configuracao_cfg) ")
+        sql.Append("UPDATE ConfigGerais SET Valor_cfg = @Valor_cfg WHERE Item_cfg = @Item_cfg AND Configuracao_cfg = @Configuracao_cfg ")
+        sql.Append("ELSE INSERT INTO ConfigGerais (Item_cfg, Configuracao_cfg, Valor_cfg) VALUES (@Item_cfg, @Configuracao_cfg, @Valor_cfg)")
+
+        If blnTransacao Then TransactionMgr.ThreadTransactionMgr().BeginTransaction()
+        Try
+            Dim dao As New SqlClientEntity
+            dao.ExecuteSql(sql.ToString(), parametros)
+            If blnTransacao Then TransactionMgr.ThreadTransactionMgr().CommitTransaction()
+        Catch ex As Exception
+            If blnTransacao Then TransactionMgr.ThreadTransactionMgr().RollbackTransaction()
+            Throw
+        End Try
     End Sub
 
     ''' <summary>
@@ -104,69 +122,47 @@ Public Class GerConfiguracoesUAU
     ''' Versão do banco de dados: a da última atualização registrada em HistoricoVersoesBD.
     ''' </summary>
     Public Function ConsultarVersaoBD() As String
-        Using historico As New HistoricoVersoesBD
-            historico.Query.AddOrderBy("DataAtualizacao_hvbd", WhereParameter.Dir.DESC)
-            historico.Query.Load()
-            If historico.RowCount = 0 Then
-                Return String.Empty
-            End If
-            Return historico.DefaultView.Fields("VersaoBD_hvbd").Value.ToString()
-        End Using
+        Return ConsultarValor("SELECT TOP 1 VersaoBD_hvbd FROM HistoricoVersoesBD ORDER BY DataAtualizacao_hvbd DESC", Nothing, String.Empty)
     End Function
 
 #End Region
 
 #Region " ConfigEmpresas "
 
-    Public Function ConsultarConfigEmpresaPorChave(ByVal empresa As Short, ByVal codTipo As Short, ByVal configuracao As String, ByVal tipo As Byte) As ConfigEmpresas
-        Dim cfgEmpresas As New ConfigEmpresas
-        cfgEmpresas.LoadByPrimaryKey(empresa, codTipo, configuracao, tipo)
-        Return cfgEmpresas
-    End Function
-
     ''' <summary>
     ''' Retorna o valor da configuração da empresa, ou valorPadrao quando ela não existe.
     ''' </summary>
-    Public Function ConsultaConfigEmpresa(ByVal empresa As Short, ByVal configuracao As String, Optional ByVal valorPadrao As String = "") As String
-        Using cfgEmpresas As ConfigEmpresas = ConsultarConfigEmpresaPorChave(empresa, 0, configuracao, 0)
-            If cfgEmpresas.RowCount = 0 Then
-                Return valorPadrao
-            End If
-            Return cfgEmpresas.s_Valor_cfg
-        End Using
+    Public Function ConsultaConfigEmpresa(ByVal empresa As Short, ByVal configuracao As String, Optional ByVal valorPadrao As Object = "") As String
+        Dim parametros As New ListDictionary
+        parametros.Add(Parametro("@CodEmp_cfg", SqlDbType.SmallInt, 0), empresa)
+        parametros.Add(Parametro("@Configuracao_cfg", SqlDbType.VarChar, 50), configuracao)
+        Return ConsultarValor("SELECT Valor_cfg FROM ConfigEmpresas WHERE CodEmp_cfg = @CodEmp_cfg AND Tipo_cfg = 0 AND CodTipo_cfg = 0 AND Configuracao_cfg = @Configuracao_cfg", parametros, valorPadrao & "")
     End Function
 
 #End Region
 
 #Region " ConfigUsuarios "
 
-    Public Function ConsultarConfigUsuariosPorChave(ByVal configuracao As String, ByVal usuario As String) As ConfigUsuarios
-        Dim cfgUsuarios As New ConfigUsuarios
-        cfgUsuarios.LoadByPrimaryKey(configuracao, usuario)
-        Return cfgUsuarios
-    End Function
-
     Private Function ConsultarConfigUsuarios(ByVal configuracao As String, ByVal usuario As String, ByVal valorPadrao As String) As String
-        Using cfgUsuarios As ConfigUsuarios = ConsultarConfigUsuariosPorChave(configuracao, usuario)
-            If cfgUsuarios.RowCount = 0 Then
-                Return valorPadrao
-            End If
-            Return cfgUsuarios.Valor_cfg & ""
-        End Using
+        Dim parametros As New ListDictionary
+        parametros.Add(Parametro("@Configuracao_cfg", SqlDbType.VarChar, 50), configuracao)
+        parametros.Add(Parametro("@Usuario_cfg", SqlDbType.VarChar, 8), usuario)
+        Return ConsultarValor("SELECT Valor_cfg FROM ConfigUsuarios WHERE Configuracao_cfg = @Configuracao_cfg AND Usuario_cfg = @Usuario_cfg", parametros, valorPadrao)
     End Function
 
     Public Sub GravarConfigUsuarios(ByVal configuracao As String, ByVal usuario As String, ByVal valor As String)
-        Dim info As New ConfigUsuariosInfo
-        info.Configuracao_cfg = configuracao
-        info.Usuario_cfg = usuario
-        info.Valor_cfg = valor
-        Using cfgUsuarios As ConfigUsuarios = ConsultarConfigUsuariosPorChave(configuracao, usuario)
-            If cfgUsuarios.RowCount = 0 Then
-                cfgUsuarios.Insert(info)
-            Else
-                cfgUsuarios.Alter(info)
-            End If
-        End Using
+        Dim parametros As New ListDictionary
+        parametros.Add(Parametro("@Configuracao_cfg", SqlDbType.VarChar, 50), configuracao)
+        parametros.Add(Parametro("@Usuario_cfg", SqlDbType.VarChar, 8), usuario)
+        parametros.Add(Parametro("@Valor_cfg", SqlDbType.VarChar, 255), valor)
+
+        Dim sql As New StringBuilder
+        sql.Append("IF EXISTS (SELECT 1 FROM ConfigUsuarios WHERE Configuracao_cfg = @Configuracao_cfg AND Usuario_cfg = @Usuario_cfg) ")
+        sql.Append("UPDATE ConfigUsuarios SET Valor_cfg = @Valor_cfg WHERE Configuracao_cfg = @Configuracao_cfg AND Usuario_cfg = @Usuario_cfg ")
+        sql.Append("ELSE INSERT INTO ConfigUsuarios (Usuario_cfg, Configuracao_cfg, Valor_cfg) VALUES (@Usuario_cfg, @Configuracao_cfg, @Valor_cfg)")
+
+        Dim dao As New SqlClientEntity
+        dao.ExecuteSql(sql.ToString(), parametros)
     End Sub
 
     Public Function ObterMoedaAtiva(ByVal usuario As String) As String

@@ -17,7 +17,7 @@ Public Class GlobalFilter
     Public Overrides Sub OnActionExecuting(ByVal actionContext As HttpActionContext)
 
         If UAUADODBUtil.IsCnUauNothing Then
-            UAUADODBUtil.Cnuau = UAUADODBUtil.OPENSqlConnection(UAUADODBUtil.CarregarStringConexao(UAUADODBUtil.connStringUtilizar.UAUWEB_POOLING))
+            UAUADODBUtil.Cnuau = UAUADODBUtil.OPENSqlConnection(UAUADODBUtil.CarregarStringConexao(UAUADODBUtil.connStringUtilizar.AppSetting))
         End If
 
         actionContext.Request.Properties.Add(Me.GetType.FullName, Stopwatch.StartNew)

@@ -1,6 +1,5 @@
 using Talledex.UAU.Repositorio;
 using UAUADODB;
-using Talledex.UAU.Repositorio.Gerenciadoras;
 
 namespace Talledex.UAU.Seguranca.Interfaces.Gerenciadoras
 {

@@ -13,27 +13,21 @@ Namespace UAUApi.Models.AcompanhamentosServicos
              Return Not IsNothing(c.obra)
            End Function,
            Sub()
-             RuleFor(Function(c)
-                       Return c.obra
-                     End Function).MaximumLength(5).WithMessage("O código da obra deve ter no máximo 5 caracteres.")
+             RuleFor(Function(c) c.obra).MaximumLength(5).WithMessage("O código da obra deve ter no máximo 5 caracteres.")
            End Sub)
 
       [When](Function(c)
              Return Not IsNothing(c.servico)
            End Function,
            Sub()
-             RuleFor(Function(c)
-                       Return c.servico
-                     End Function).MaximumLength(10).WithMessage("O código do serviço deve ter no máximo 10 caracteres.")
+             RuleFor(Function(c) c.servico).MaximumLength(10).WithMessage("O código do serviço deve ter no máximo 10 caracteres.")
            End Sub)
 
       [When](Function(c)
              Return Not IsNothing(c.mes_pl)
            End Function,
            Sub()
-             RuleFor(Function(c)
-                       Return c.mes_pl
-                     End Function).MaximumLength(10).WithMessage("O mês deve ter no máximo 10 caracteres.")
+             RuleFor(Function(c) c.mes_pl).MaximumLength(10).WithMessage("O mês deve ter no máximo 10 caracteres.")
            End Sub)
 
       ' Dates arrive as strings, so only length is limited. Any text up to 10 characters passes,
@@ -42,36 +36,28 @@ Namespace UAUApi.Models.AcompanhamentosServicos
              Return Not IsNothing(c.data_inicio)
            End Function,
            Sub()
-             RuleFor(Function(c)
-                       Return c.data_inicio
-                     End Function).MaximumLength(10).WithMessage("A data de início deve ter no máximo 10 caracteres.")
+             RuleFor(Function(c) c.data_inicio).MaximumLength(10).WithMessage("A data de início deve ter no máximo 10 caracteres.")
            End Sub)
 
       [When](Function(c)
              Return Not IsNothing(c.data_fim)
            End Function,
            Sub()
-             RuleFor(Function(c)
-                       Return c.data_fim
-                     End Function).MaximumLength(10).WithMessage("A data de término deve ter no máximo 10 caracteres.")
+             RuleFor(Function(c) c.data_fim).MaximumLength(10).WithMessage("A data de término deve ter no máximo 10 caracteres.")
            End Sub)
 
       [When](Function(c)
              Return Not IsNothing(c.sequencia)
            End Function,
            Sub()
-             RuleFor(Function(c)
-                       Return c.sequencia
-                     End Function).MaximumLength(20).WithMessage("A sequência deve ter no máximo 20 caracteres.")
+             RuleFor(Function(c) c.sequencia).MaximumLength(20).WithMessage("A sequência deve ter no máximo 20 caracteres.")
            End Sub)
 
       [When](Function(c)
              Return Not IsNothing(c.servico)
            End Function,
            Sub()
-             RuleFor(Function(c)
-                       Return c.servico
-                     End Function).MaximumLength(10).WithMessage("O código de serviço deve ter no máximo 10 caracteres.")
+             RuleFor(Function(c) c.servico).MaximumLength(10).WithMessage("O código de serviço deve ter no máximo 10 caracteres.")
            End Sub)
 
       ' The budget-item check runs only when orcamento is given. An itemOrcamento sent without
@@ -81,9 +67,7 @@ Namespace UAUApi.Models.AcompanhamentosServicos
            End Function,
            Sub()
              ' The rule targets the whole request because it must compare two fields.
-             RuleFor(Function(c)
-                       Return c
-                     End Function).Must(Function(x)
+             RuleFor(Function(c) c).Must(Function(x)
                                           ' The request passes only if orcamento > 0 with an item,
                                           ' or orcamento = 0 without one. Examples: 12 with ""
                                           ' fails, 0 with "A1" fails, and any negative value

@@ -8,6 +8,7 @@ Namespace UAUApi.Models.Planejamento
     ''' Update request for a planned service: Empresa is numeric, and every other identifier is a
     ''' string code.
     ''' </summary>
+#If False Then ' repeat of AtualizarServicoPlanejamento; the fuller copy in AtualizarServicoPlanejamento.vb is built
     Public Class AtualizarServicoPlanejamento
 
         Public Property Empresa As Short
@@ -25,6 +26,7 @@ Namespace UAUApi.Models.Planejamento
         Public Property Usuario As String
 
     End Class
+#End If
 
 #End Region
 

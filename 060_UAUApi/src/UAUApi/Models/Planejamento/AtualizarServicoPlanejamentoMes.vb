@@ -3,7 +3,7 @@ Imports System.ComponentModel.DataAnnotations
 
 Namespace UAUApi.Models.Planejamento
     <Validator(GetType(AtualizarServicoPlanejamentoMesValidation))>
-    Public Class AtualizarServicoPlanejamentoMes
+    Partial Public Class AtualizarServicoPlanejamentoMes
         ''' <summary>
         ''' Required never fails on value types such as Short and Double, because a missing value
         ''' binds as 0. Only the string fields are really enforced.

@@ -1,8 +1,9 @@
 Imports FluentValidation
 
 Namespace UAUApi.Models.Planejamento
-Public Class AtualizarServicoPlanejamentoMes
+Partial Public Class AtualizarServicoPlanejamentoMes
 
+#If False Then ' declared in AtualizarServicoPlanejamentoMes.vb
     Public Property Empresa As Short
     Public Property Obra As String
     Public Property Produto As String
@@ -10,10 +11,13 @@ Public Class AtualizarServicoPlanejamentoMes
     Public Property Item As String
     Public Property Servico As String
     Public Property Mes As String
+#End If
     Public Property Quantidade As Double
     Public Property EaMeta As Double
     Public Property CustoMeta As Double
+#If False Then ' declared in AtualizarServicoPlanejamentoMes.vb
     Public Property Usuario As String
+#End If
 
 
 End Class

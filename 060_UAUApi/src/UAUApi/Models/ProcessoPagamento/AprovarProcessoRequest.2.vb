@@ -1,14 +1,18 @@
 Imports FluentValidation
 
 Namespace UAUApi.Models.ProcessoPagamento
-Public Class AprovarProcessoRequest
+Partial Public Class AprovarProcessoRequest
+#If False Then ' declared in AprovarProcessoRequest.vb
     Public login_usuario As String
     Public departamento As String
     Public cargo As String
+#End If
     Public empresa As Integer
     Public obra As String
     Public numeroproc As Integer
+#If False Then ' declared in AprovarProcessoRequest.vb
     Public observacaoJustificativa As String
+#End If
     Public tipo_historico As Integer
 
 End Class

@@ -4,9 +4,8 @@ Namespace UAUApi.Models.ProcessoPagamento
     ''' <summary>
     ''' Validation rules for this type live in AprovarProcessoRequestValidation.
     ''' </summary>
-    #If False Then ' repeat of AprovarProcessoRequest; the copy in AprovarProcessoRequest.2.vb is built
     <Validator(GetType(AprovarProcessoRequestValidation))>
-    Public Class AprovarProcessoRequest
+    Partial Public Class AprovarProcessoRequest
         Public Property cod_empresa As Integer
         Public Property cod_obra As String
         Public Property numero_processo As String
@@ -19,7 +18,6 @@ Namespace UAUApi.Models.ProcessoPagamento
         Public Property codigoJustificativa As Integer
         Public Property observacaoJustificativa As String
     End Class
-    #End If
 
     ''' <summary>
     ''' Items carry only the process key and login; status and justification come from the enclosing
