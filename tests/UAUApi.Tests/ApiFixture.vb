@@ -16,7 +16,7 @@ Public Class ApiFixture
     Public ReadOnly Property Site As String
 
     Public Sub New()
-        Dim raiz = AppDomain.CurrentDomain.BaseDirectory
+        Dim raiz = Path.GetDirectoryName(GetType(ApiFixture).Assembly.Location)
         While Not File.Exists(Path.Combine(raiz, "Backend.sln"))
             raiz = Path.GetDirectoryName(raiz.TrimEnd(Path.DirectorySeparatorChar))
         End While

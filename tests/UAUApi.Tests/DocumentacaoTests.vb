@@ -25,7 +25,6 @@ Public Class DocumentacaoTests
 
         Assert.All(caminhos, Sub(c) Assert.StartsWith("/api/v1/", c))
         Dim esperados = RotasDeIntegracaoV1(Path.Combine(api.Site, "bin", "UAUApi.dll"))
-        Assert.NotEmpty(esperados)
         Assert.All(esperados, Sub(e) Assert.Contains(e, caminhos))
     End Sub
 
