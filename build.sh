@@ -3,7 +3,7 @@
 # the folder that xsp4 serves.
 set -euo pipefail
 cd "$(dirname "$0")"
-dotnet build Backend.sln -c Release -nologo -v q -clp:NoSummary "$@"
+dotnet build Backend.sln -c Release -nologo -v q "-clp:NoSummary;ErrorsOnly" "$@"
 site=out/UAUApi
 rm -rf "$site"
 mkdir -p "$site/bin"
