@@ -34,6 +34,7 @@ Public Class Enumeradores
     Enum NaturezaJuridica
         Fisica = 0
         Juridica = 1
+        NaoSeAplica = 2
     End Enum
 #End Region
 
@@ -295,6 +296,15 @@ Public Class Enumeradores
     Enum TipoValidaCPFCNPJ
         Importacao = 1
         Manutencao = 2
+    End Enum
+
+    ''' <summary>
+    ''' Tipo do documento formatado por FormatarCpfCnpj: CPF, CNPJ ou CEI.
+    ''' </summary>
+    Enum TipoCPFCNPJ
+        Fisica = 0
+        Juridica = 1
+        Inscricao = 2
     End Enum
 #End Region
 

@@ -11,8 +11,8 @@ Public Class LogAuditoriaLgpd
     ''' Each instance resolves its own logging and lock-check services from the factory when it is
     ''' constructed. A failure to resolve them surfaces at construction, not at the first call.
     ''' </summary>
-    Dim logLgpd As Seguranca.LGPD.Interfaces.ILogAuditoria = Injector.Clientes.FabricaServicos.CriarInstanciaObjeto(Of Seguranca.LGPD.Interfaces.ILogAuditoria)()
-    Dim lgpdUau As Seguranca.LGPD.Interfaces.ILgpdUau = Injector.Clientes.FabricaServicos.CriarInstanciaObjeto(Of Seguranca.LGPD.Interfaces.ILgpdUau)()
+    Dim logLgpd As Talledex.UAU.Seguranca.LGPD.Interfaces.ILogAuditoria = Injector.Clientes.FabricaServicos.CriarInstanciaObjeto(Of Talledex.UAU.Seguranca.LGPD.Interfaces.ILogAuditoria)()
+    Dim lgpdUau As Talledex.UAU.Seguranca.LGPD.Interfaces.ILgpdUau = Injector.Clientes.FabricaServicos.CriarInstanciaObjeto(Of Talledex.UAU.Seguranca.LGPD.Interfaces.ILgpdUau)()
 
     Public Sub GravarLog(acao As Byte, tipoContexto As Integer, codigoPessoa As Integer, origem As String)
         Try
@@ -87,7 +87,7 @@ Public Class ManutencaoLayoutLgpd
     Public Sub ConfigurarMapaLayoutsLGPD()
         Try
 
-            Dim layout As New Seguranca.LGPD.MapaLayoutFiscal()
+            Dim layout As New Talledex.UAU.Seguranca.LGPD.MapaLayoutFiscal()
             layout.ExecutarScriptManutencaoMapaLayouts()
 
 
@@ -101,7 +101,7 @@ Public Class ManutencaoLayoutLgpd
         Try
 
             ' Using disposes MapaContextoLog even when the maintenance script throws.
-            Using logGeren As New Seguranca.LGPD.Logs.MapaContextoLog
+            Using logGeren As New Talledex.UAU.Seguranca.LGPD.Logs.MapaContextoLog
                 logGeren.ExecutarScriptManutencaoContextoLogUsoLGPD()
             End Using
 
@@ -127,133 +127,133 @@ Public Class TipoContexto
 
     Public ReadOnly Property eSocial As Integer
         Get
-            Return Seguranca.LGPD.LayoutFiscal.eSocial.ID
+            Return Talledex.UAU.Seguranca.LGPD.LayoutFiscal.eSocial.ID
         End Get
     End Property
 
     Public ReadOnly Property RAIS As Integer
         Get
-            Return Seguranca.LGPD.LayoutFiscal.RAIS.ID
+            Return Talledex.UAU.Seguranca.LGPD.LayoutFiscal.RAIS.ID
         End Get
     End Property
 
     Public ReadOnly Property DIMOB As Integer
         Get
-            Return Seguranca.LGPD.LayoutFiscal.DIMOB.ID
+            Return Talledex.UAU.Seguranca.LGPD.LayoutFiscal.DIMOB.ID
         End Get
     End Property
 
     Public ReadOnly Property DIRF As Integer
         Get
-            Return Seguranca.LGPD.LayoutFiscal.DIRF.ID
+            Return Talledex.UAU.Seguranca.LGPD.LayoutFiscal.DIRF.ID
         End Get
     End Property
 
     Public ReadOnly Property CAGED As Integer
         Get
-            Return Seguranca.LGPD.LayoutFiscal.CAGED.ID
+            Return Talledex.UAU.Seguranca.LGPD.LayoutFiscal.CAGED.ID
         End Get
     End Property
 
     Public ReadOnly Property SEFIP As Integer
         Get
-            Return Seguranca.LGPD.LayoutFiscal.SEFIP.ID
+            Return Talledex.UAU.Seguranca.LGPD.LayoutFiscal.SEFIP.ID
         End Get
     End Property
 
     Public ReadOnly Property REINF As Integer
         Get
-            Return Seguranca.LGPD.LayoutFiscal.REINF.ID
+            Return Talledex.UAU.Seguranca.LGPD.LayoutFiscal.REINF.ID
         End Get
     End Property
 
     Public ReadOnly Property ECF As Integer
         Get
-            Return Seguranca.LGPD.LayoutFiscal.ECF.ID
+            Return Talledex.UAU.Seguranca.LGPD.LayoutFiscal.ECF.ID
         End Get
     End Property
 
     Public ReadOnly Property ECD As Integer
         Get
-            Return Seguranca.LGPD.LayoutFiscal.ECD.ID
+            Return Talledex.UAU.Seguranca.LGPD.LayoutFiscal.ECD.ID
         End Get
     End Property
 
     Public ReadOnly Property EFDContribuicoes As Integer
         Get
-            Return Seguranca.LGPD.LayoutFiscal.EFDContribuicoes.ID
+            Return Talledex.UAU.Seguranca.LGPD.LayoutFiscal.EFDContribuicoes.ID
         End Get
     End Property
 
     Public ReadOnly Property EfdIcmsIpi As Integer
         Get
-            Return Seguranca.LGPD.LayoutFiscal.EfdICmsIpi.ID
+            Return Talledex.UAU.Seguranca.LGPD.LayoutFiscal.EfdICmsIpi.ID
         End Get
     End Property
 
     Public ReadOnly Property NFe As Integer
         Get
-            Return Seguranca.LGPD.LayoutFiscal.NFe.ID
+            Return Talledex.UAU.Seguranca.LGPD.LayoutFiscal.NFe.ID
         End Get
     End Property
 
     Public ReadOnly Property Boleto As Integer
         Get
-            Return Seguranca.LGPD.LayoutFiscal.Boleto.ID
+            Return Talledex.UAU.Seguranca.LGPD.LayoutFiscal.Boleto.ID
         End Get
     End Property
 
     Public ReadOnly Property SPC As Integer
         Get
-            Return Seguranca.LGPD.LayoutFiscal.SPC.ID
+            Return Talledex.UAU.Seguranca.LGPD.LayoutFiscal.SPC.ID
         End Get
     End Property
 
     Public ReadOnly Property Cobranca As Integer
         Get
-            Return Seguranca.LGPD.LayoutFiscal.Cobranca.ID
+            Return Talledex.UAU.Seguranca.LGPD.LayoutFiscal.Cobranca.ID
         End Get
     End Property
 
     Public ReadOnly Property Contrato As Integer
         Get
-            Return Seguranca.LGPD.LayoutFiscal.Contrato.ID
+            Return Talledex.UAU.Seguranca.LGPD.LayoutFiscal.Contrato.ID
         End Get
     End Property
 
     Public ReadOnly Property Pagamento As Integer
         Get
-            Return Seguranca.LGPD.LayoutFiscal.Pagamento.ID
+            Return Talledex.UAU.Seguranca.LGPD.LayoutFiscal.Pagamento.ID
         End Get
     End Property
 
     Public ReadOnly Property SeguroDesemprego As Integer
         Get
-            Return Seguranca.LGPD.LayoutFiscal.SeguroDesemprego.ID
+            Return Talledex.UAU.Seguranca.LGPD.LayoutFiscal.SeguroDesemprego.ID
         End Get
     End Property
 
     Public ReadOnly Property NIS As Integer
         Get
-            Return Seguranca.LGPD.LayoutFiscal.NIS.ID
+            Return Talledex.UAU.Seguranca.LGPD.LayoutFiscal.NIS.ID
         End Get
     End Property
 
     Public ReadOnly Property Beneficio As Integer
         Get
-            Return Seguranca.LGPD.LayoutFiscal.Beneficio.ID
+            Return Talledex.UAU.Seguranca.LGPD.LayoutFiscal.Beneficio.ID
         End Get
     End Property
 
     Public ReadOnly Property GRRF As Integer
         Get
-            Return Seguranca.LGPD.LayoutFiscal.GRRF.ID
+            Return Talledex.UAU.Seguranca.LGPD.LayoutFiscal.GRRF.ID
         End Get
     End Property
 
     Public ReadOnly Property Qualificacao As Integer
         Get
-            Return Seguranca.LGPD.LayoutFiscal.Qualificacao.ID
+            Return Talledex.UAU.Seguranca.LGPD.LayoutFiscal.Qualificacao.ID
         End Get
     End Property
 
@@ -263,139 +263,139 @@ Public Class TipoContexto
     ''' </summary>
     Public ReadOnly Property CadastroPessoa As Integer
         Get
-            Return Seguranca.LGPD.Logs.ContextoLog.CadastroPessoas.ID
+            Return Talledex.UAU.Seguranca.LGPD.Logs.ContextoLog.CadastroPessoas.ID
         End Get
     End Property
 
     Public ReadOnly Property PessoasTelefone As Integer
         Get
-            Return Seguranca.LGPD.Logs.ContextoLog.PessoasTelefone.ID
+            Return Talledex.UAU.Seguranca.LGPD.Logs.ContextoLog.PessoasTelefone.ID
         End Get
     End Property
 
     Public ReadOnly Property PessoasDocumento As Integer
         Get
-            Return Seguranca.LGPD.Logs.ContextoLog.PessoasDocumento.ID
+            Return Talledex.UAU.Seguranca.LGPD.Logs.ContextoLog.PessoasDocumento.ID
         End Get
     End Property
 
     Public ReadOnly Property PessoasContaBancaria As Integer
         Get
-            Return Seguranca.LGPD.Logs.ContextoLog.PessoasContaBancaria.ID
+            Return Talledex.UAU.Seguranca.LGPD.Logs.ContextoLog.PessoasContaBancaria.ID
         End Get
     End Property
 
     Public ReadOnly Property PessoasPNE As Integer
         Get
-            Return Seguranca.LGPD.Logs.ContextoLog.PessoasPNE.ID
+            Return Talledex.UAU.Seguranca.LGPD.Logs.ContextoLog.PessoasPNE.ID
         End Get
     End Property
 
     Public ReadOnly Property PessoasDependente As Integer
         Get
-            Return Seguranca.LGPD.Logs.ContextoLog.ProspectsDependente.ID
+            Return Talledex.UAU.Seguranca.LGPD.Logs.ContextoLog.ProspectsDependente.ID
         End Get
     End Property
 
     Public ReadOnly Property PessoasBens As Integer
         Get
-            Return Seguranca.LGPD.Logs.ContextoLog.PessoasBens.ID
+            Return Talledex.UAU.Seguranca.LGPD.Logs.ContextoLog.PessoasBens.ID
         End Get
     End Property
 
     Public ReadOnly Property CadastroProspects As Integer
         Get
-            Return Seguranca.LGPD.Logs.ContextoLog.CadastroProspects.ID
+            Return Talledex.UAU.Seguranca.LGPD.Logs.ContextoLog.CadastroProspects.ID
         End Get
     End Property
 
     Public ReadOnly Property ProspectsTelefone As Integer
         Get
-            Return Seguranca.LGPD.Logs.ContextoLog.ProspectsTelefone.ID
+            Return Talledex.UAU.Seguranca.LGPD.Logs.ContextoLog.ProspectsTelefone.ID
         End Get
     End Property
 
     Public ReadOnly Property ProspectsDocumento As Integer
         Get
-            Return Seguranca.LGPD.Logs.ContextoLog.ProspectsDocumento.ID
+            Return Talledex.UAU.Seguranca.LGPD.Logs.ContextoLog.ProspectsDocumento.ID
         End Get
     End Property
 
     Public ReadOnly Property ProspectsContaBancaria As Integer
         Get
-            Return Seguranca.LGPD.Logs.ContextoLog.ProspectsContaBancaria.ID
+            Return Talledex.UAU.Seguranca.LGPD.Logs.ContextoLog.ProspectsContaBancaria.ID
         End Get
     End Property
 
     Public ReadOnly Property ProspectsDependente As Integer
         Get
-            Return Seguranca.LGPD.Logs.ContextoLog.ProspectsDependente.ID
+            Return Talledex.UAU.Seguranca.LGPD.Logs.ContextoLog.ProspectsDependente.ID
         End Get
     End Property
 
     Public ReadOnly Property BloqueioPessoas As Integer
         Get
-            Return Seguranca.LGPD.Logs.ContextoLog.BloqueioPessoas.ID
+            Return Talledex.UAU.Seguranca.LGPD.Logs.ContextoLog.BloqueioPessoas.ID
         End Get
     End Property
 
     Public ReadOnly Property DesbloqueioPessoas As Integer
         Get
-            Return Seguranca.LGPD.Logs.ContextoLog.DesbloqueioPessoas.ID
+            Return Talledex.UAU.Seguranca.LGPD.Logs.ContextoLog.DesbloqueioPessoas.ID
         End Get
     End Property
 
     Public ReadOnly Property BloqueioProspects As Integer
         Get
-            Return Seguranca.LGPD.Logs.ContextoLog.BloqueioProspects.ID
+            Return Talledex.UAU.Seguranca.LGPD.Logs.ContextoLog.BloqueioProspects.ID
         End Get
     End Property
 
     Public ReadOnly Property DesbloqueioProspects As Integer
         Get
-            Return Seguranca.LGPD.Logs.ContextoLog.DesbloqueioProspects.ID
+            Return Talledex.UAU.Seguranca.LGPD.Logs.ContextoLog.DesbloqueioProspects.ID
         End Get
     End Property
 
     Public ReadOnly Property RelatorioDadosPessoas As Integer
         Get
-            Return Seguranca.LGPD.Logs.ContextoLog.RelatorioDadosPessoas.ID
+            Return Talledex.UAU.Seguranca.LGPD.Logs.ContextoLog.RelatorioDadosPessoas.ID
         End Get
     End Property
 
     Public ReadOnly Property RelatorioDadosProspects As Integer
         Get
-            Return Seguranca.LGPD.Logs.ContextoLog.RelatorioDadosProspects.ID
+            Return Talledex.UAU.Seguranca.LGPD.Logs.ContextoLog.RelatorioDadosProspects.ID
         End Get
     End Property
 
     Public ReadOnly Property RelatorioLogsPessoas As Integer
         Get
-            Return Seguranca.LGPD.Logs.ContextoLog.RelatorioLogsPessoas.ID
+            Return Talledex.UAU.Seguranca.LGPD.Logs.ContextoLog.RelatorioLogsPessoas.ID
         End Get
     End Property
 
     Public ReadOnly Property RelatorioLogsProspects As Integer
         Get
-            Return Seguranca.LGPD.Logs.ContextoLog.RelatorioLogsProspects.ID
+            Return Talledex.UAU.Seguranca.LGPD.Logs.ContextoLog.RelatorioLogsProspects.ID
         End Get
     End Property
 
     Public ReadOnly Property CadastroPessoaAPI As Integer
         Get
-            Return Seguranca.LGPD.Logs.ContextoLog.CadastroPessoaAPI.ID
+            Return Talledex.UAU.Seguranca.LGPD.Logs.ContextoLog.CadastroPessoaAPI.ID
         End Get
     End Property
 
     Public ReadOnly Property CadastroProspectAPI As Integer
         Get
-            Return Seguranca.LGPD.Logs.ContextoLog.CadastroProspectAPI.ID
+            Return Talledex.UAU.Seguranca.LGPD.Logs.ContextoLog.CadastroProspectAPI.ID
         End Get
     End Property
 
     Public ReadOnly Property CadastroPropostaAPI As Integer
         Get
-            Return Seguranca.LGPD.Logs.ContextoLog.CadastroPropostaAPI.ID
+            Return Talledex.UAU.Seguranca.LGPD.Logs.ContextoLog.CadastroPropostaAPI.ID
         End Get
     End Property
 

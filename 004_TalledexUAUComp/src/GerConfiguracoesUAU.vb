@@ -107,6 +107,22 @@ Partial Public Class GerConfiguracoesUAU
     End Sub
 
     ''' <summary>
+    ''' Indica se o CPF / CNPJ das pessoas é consistido no cadastro e na importação
+    ''' (WValidarCpfCnpj; sem a configuração, consiste).
+    ''' </summary>
+    Public Function DeveValidarCpfCnpj() As Boolean
+        Return ConsultarConfigGerais("ConfGeral", "WValidarCpfCnpj", "Sim") = "Sim"
+    End Function
+
+    ''' <summary>
+    ''' Indica se a busca de CPF / CNPJ duplicado considera também as pessoas inativas
+    ''' (WValidarCpfCnpjPesInativa; sem a configuração, só as ativas).
+    ''' </summary>
+    Public Function ConfigValidarCpfCnpjPesInativa() As Boolean
+        Return ConsultarConfigGerais("ConfGeral", "WValidarCpfCnpjPesInativa", "Não") = "Sim"
+    End Function
+
+    ''' <summary>
     ''' Casas decimais de quantidade e preço unitário (WQtdeCasasDec e WPreUnitCasasDec).
     ''' </summary>
     Public Function ObterConfiguracaoDeCasasDecimais() As CasaDecimal

@@ -25,7 +25,7 @@ Public Class GerPermissoes
     ''' <param name="Senha"></param>
     ''' <returns></returns>
     ''' <remarks></remarks>
-    Public Function AutenticarUsuarioUAU(ByVal LoginUsuario As String, ByVal Senha As String) As Boolean Implements IControlePermissao.AutenticarUsuarioUAU
+    Public Function AutenticarUsuarioUAU(ByVal LoginUsuario As String, ByVal Senha As String) As Boolean
         Dim NewUsuarios As New Usuarios
         Dim ClGerSeguranca As New GerSeguranca
 
@@ -52,7 +52,7 @@ Public Class GerPermissoes
     ''' <summary>
     ''' Always checks the system's own user table, whatever sign-in method is configured.
     ''' </summary>
-    Public Function AutenticarUsuarioMobile(ByVal LoginUsuario As String, ByVal Senha As String) As Boolean Implements IControlePermissao.AutenticarUsuarioMobile
+    Public Function AutenticarUsuarioMobile(ByVal LoginUsuario As String, ByVal Senha As String) As Boolean
         Try
             Return AutenticarUsuarioDoUAU(LoginUsuario, Senha)
         Catch ex As Exception
@@ -67,7 +67,7 @@ Public Class GerPermissoes
     ''' <param name="Senha"></param>
     ''' <returns></returns>
     ''' <remarks></remarks>
-    Public Function AutenticarUsuarioPortalUAU(ByVal LoginUsuario As String, ByVal Senha As String) As Boolean Implements IControlePermissao.AutenticarUsuarioPortalUAU
+    Public Function AutenticarUsuarioPortalUAU(ByVal LoginUsuario As String, ByVal Senha As String) As Boolean
         Try
 
             ' The password is compared in its portal encryption. Only active people (AtInat_pes =
@@ -101,7 +101,7 @@ Public Class GerPermissoes
     ''' <param name="Senha"></param>
     ''' <returns></returns>
     ''' <remarks></remarks>
-    Public Function CriptografaSenhaUAU(Senha As String) As String Implements IControlePermissao.CriptografaSenhaUAU
+    Public Function CriptografaSenhaUAU(Senha As String) As String
         Return Criptografia.CriptografaSenhaUAU(Senha)
     End Function
 
@@ -224,7 +224,7 @@ Public Class GerPermissoes
     ''' <param name="obra"></param>
     ''' <returns></returns>
     ''' <remarks></remarks>
-    Function ConsultaUsuariosPorPermissaoObra(ByVal programa As String, ByVal acesso As Integer, ByVal empresa As Integer, ByVal obra As String) As String Implements IControlePermissao.ConsultaUsuariosPorPermissaoObra
+    Function ConsultaUsuariosPorPermissaoObra(ByVal programa As String, ByVal acesso As Integer, ByVal empresa As Integer, ByVal obra As String) As String
         ' Nivel_po >= acesso compares the whole sum, not a single flag: a stored 3 passes a
         ' request for 2, and a stored 8 passes a request for 4. Text values have quotes doubled;
         ' empresa and acesso are numbers.
@@ -259,7 +259,7 @@ Public Class GerPermissoes
     ''' </param>
     ''' <returns></returns>
     ''' <remarks></remarks>
-    Function ConsultaUsuariosPorProgramaPermissao(ByVal programa As String, ByVal acesso As Integer) As String Implements IControlePermissao.ConsultaUsuariosPorProgramaPermissao
+    Function ConsultaUsuariosPorProgramaPermissao(ByVal programa As String, ByVal acesso As Integer) As String
         ' Only users with their own UsrProg row for the program come back. The WHERE on Prog_up
         ' and Atrib_up drops the rows the outer join leaves empty, and group permissions are not
         ' consulted.
@@ -296,7 +296,7 @@ Public Class GerPermissoes
             campoBanco As String,
             campoConta As String,
             Optional retornaAND As Boolean = True,
-            Optional restringir As Boolean = True) As String Implements IControlePermissao.PermissaoBancoContaUsuario
+            Optional restringir As Boolean = True) As String
         Dim filtroPermissao As New Text.StringBuilder
         With filtroPermissao
             If retornaAND Then
@@ -317,7 +317,7 @@ Public Class GerPermissoes
         Return filtroPermissao.ToString()
     End Function
 
-    Public Function BuscaSomatorioPermissaoPrograma(ByVal loginUsuario As String, ByVal programa As String) As Short Implements IControlePermissao.BuscaSomatorioPermissaoPrograma
+    Public Function BuscaSomatorioPermissaoPrograma(ByVal loginUsuario As String, ByVal programa As String) As Short
         ' Consultar permissão para o programa (grupo e usuário) 
         Dim esp As Integer = 1
         Try
@@ -371,7 +371,7 @@ Public Class GerPermissoes
 
     Public Function BuscaSomatorioPermissaoPrograma(ByVal LoginUsuario As String, ByVal Empresa As Short,
                                                     ByVal Obra As String, ByVal Programa As String _
-                                                    ) As Short Implements IControlePermissao.BuscaSomatorioPermissaoPrograma
+                                                    ) As Short
 
         ' Consultar permissão para o programa (grupo, usuário e obra)
         Dim esp As Integer = 1
@@ -418,7 +418,7 @@ Public Class GerPermissoes
 
     Public Function ListaPermissoes(ByVal LoginUsuario As String,
                                     ByVal Programa As String
-                                    ) As EnumPermissaoUAU() Implements IControlePermissao.ListaPermissoes
+                                    ) As EnumPermissaoUAU()
 
         Try
 
@@ -438,7 +438,7 @@ Public Class GerPermissoes
                                     ByVal Empresa As Short,
                                     ByVal Obra As String,
                                     ByVal Programa As String
-                                    ) As EnumPermissaoUAU() Implements IControlePermissao.ListaPermissoes
+                                    ) As EnumPermissaoUAU()
 
         Try
             Dim somatorio As Short
@@ -534,7 +534,7 @@ Public Class GerPermissoes
         End Try
     End Function
 
-    Public Function PossuiPermissao(ByVal LoginUsuario As String, ByVal Empresa As Short, ByVal Obra As String, ByVal Programa As String, ByVal Permissao As EnumPermissaoUAU) Implements IControlePermissao.PossuiPermissao
+    Public Function PossuiPermissao(ByVal LoginUsuario As String, ByVal Empresa As Short, ByVal Obra As String, ByVal Programa As String, ByVal Permissao As EnumPermissaoUAU)
         Dim resultadoValidacao = New Seguranca.ValidadePermissao
         Try
             resultadoValidacao = UsuarioPossuiPermissao(LoginUsuario, Empresa, Obra, Programa, Permissao)
@@ -552,7 +552,7 @@ Public Class GerPermissoes
     ''' <param name="programa">programa e permissão informada como parâmetro do método</param>
     ''' <param name="permissao"></param>
     ''' <returns>Retorna um objeto do tipo <see cref="Seguranca.ValidadePermissao"></see></returns>
-    Public Function UsuarioPossuiPermissao(ByVal loginUsuario As String, ByVal programa As String, ByVal permissao As EnumPermissaoUAU) As Seguranca.ValidadePermissao Implements IControlePermissao.UsuarioPossuiPermissao
+    Public Function UsuarioPossuiPermissao(ByVal loginUsuario As String, ByVal programa As String, ByVal permissao As EnumPermissaoUAU) As Seguranca.ValidadePermissao
 
         Dim permissaoClass As New Seguranca.ValidadePermissao
         Dim obra As String = Nothing
@@ -600,7 +600,7 @@ Public Class GerPermissoes
     ''' <param name="Programa">programa informado como parâmetro do método</param>
     ''' <param name="Permissao">Permissão informada como parâmetro do método</param>
     ''' <returns>Retorna um objeto do tipo <see cref="Seguranca.ValidadePermissao"></see></returns>
-    Public Function UsuarioPossuiPermissao(ByVal loginUsuario As String, ByVal empresa As Short, ByVal obra As String, ByVal programa As String, ByVal permissao As EnumPermissaoUAU) As Seguranca.ValidadePermissao Implements IControlePermissao.UsuarioPossuiPermissao
+    Public Function UsuarioPossuiPermissao(ByVal loginUsuario As String, ByVal empresa As Short, ByVal obra As String, ByVal programa As String, ByVal permissao As EnumPermissaoUAU) As Seguranca.ValidadePermissao
 
         Dim permissaoClass As New Seguranca.ValidadePermissao
 
@@ -732,7 +732,7 @@ Public Class GerPermissoes
     ''' True only when PermissaoContida is one of the powers of two in the decomposed sum, so a
     ''' single flag must be asked for. A sum of 12 contains 4 and 8 but not 12.
     ''' </summary>
-    Public Function ContemPermissao(ByVal SomatorioPermissao As Short, ByVal PermissaoContida As EnumPermissaoUAU) As Boolean Implements IControlePermissao.ContemPermissao
+    Public Function ContemPermissao(ByVal SomatorioPermissao As Short, ByVal PermissaoContida As EnumPermissaoUAU) As Boolean
 
         Dim IndexPermissao As Integer = Array.IndexOf(DecompoePermissoes(SomatorioPermissao), PermissaoContida)
         If (IndexPermissao >= 0) Then Return (True)
@@ -744,7 +744,7 @@ Public Class GerPermissoes
 
 #Region "Obras"
 
-    Public Function ConsultarObrasUsuario(ByVal LoginUsuario As String, ByVal NUmEmpresa As Short, ByVal ParamArray CamposRetorno() As String) As Obras Implements IControlePermissao.ConsultarObrasUsuario
+    Public Function ConsultarObrasUsuario(ByVal LoginUsuario As String, ByVal NUmEmpresa As Short, ByVal ParamArray CamposRetorno() As String) As Obras
 
         Dim Obra As New Obras
         Dim ObraUsr As New ObrUsr
@@ -803,20 +803,20 @@ Public Class GerPermissoes
 
     End Function
 
-    Public Function ConsultarObrasUsuario(ByVal LoginUsuario As String, ByVal ParamArray CamposRetorno() As String) As Obras Implements IControlePermissao.ConsultarObrasUsuario
+    Public Function ConsultarObrasUsuario(ByVal LoginUsuario As String, ByVal ParamArray CamposRetorno() As String) As Obras
 
         Dim numEmpresa As Short = -1
         Return ConsultarObrasUsuario(LoginUsuario, numEmpresa, CamposRetorno)
 
     End Function
 
-    Public Function ConsultarObrasUsuario(ByVal LoginUsuario As String, ByVal NUmEmpresa As Short) As Obras Implements IControlePermissao.ConsultarObrasUsuario
+    Public Function ConsultarObrasUsuario(ByVal LoginUsuario As String, ByVal NUmEmpresa As Short) As Obras
 
         Return ConsultarObrasUsuario(LoginUsuario, NUmEmpresa, Nothing)
 
     End Function
 
-    Public Function ConsultarObrasUsuario(ByVal LoginUsuario As String) As Obras Implements IControlePermissao.ConsultarObrasUsuario
+    Public Function ConsultarObrasUsuario(ByVal LoginUsuario As String) As Obras
 
         Try
             Dim numEmpresa As Short = -1
@@ -828,7 +828,7 @@ Public Class GerPermissoes
 
     End Function
 
-    Public Function ConsultaPermObrUsr(ByVal loginUsuario As String, ByVal numEmpresa As Integer, ByVal codgObra As String) As Boolean Implements IControlePermissao.ConsultaPermObrUsr
+    Public Function ConsultaPermObrUsr(ByVal loginUsuario As String, ByVal numEmpresa As Integer, ByVal codgObra As String) As Boolean
 
         Dim obrasUsuario As New Obras
         Dim listaObras As New List(Of ObrasInfo)
@@ -867,7 +867,7 @@ Public Class GerPermissoes
     Public Function PermissaoProcessoPgtoFolha(ByVal loginUsuario As String,
                                                ByVal nomeTabela As String,
                                                ByVal possuiWhere As Boolean,
-                                               Optional ByVal scriptBDBaseConexao As String = Nothing) As String Implements IControlePermissao.PermissaoProcessoPgtoFolha
+                                               Optional ByVal scriptBDBaseConexao As String = Nothing) As String
         Try
             Dim filtroPermissao As String = String.Empty
             Dim campoProcPagto As String = String.Empty
@@ -941,7 +941,7 @@ Public Class GerPermissoes
 
 #Region "GerPermissoes"
 
-    Public Function ConsultarPermissaoGrupoUsuariosPorChave(ByVal codigoGrupo As String, ByVal programa As String) As GrpProg Implements IControlePermissao.ConsultarPermissaoGrupoUsuariosPorChave
+    Public Function ConsultarPermissaoGrupoUsuariosPorChave(ByVal codigoGrupo As String, ByVal programa As String) As GrpProg
 
         Try
 
@@ -955,7 +955,7 @@ Public Class GerPermissoes
 
     End Function
 
-    Public Function GravarPemissaoGrupoUsuarios(ByVal Info As GrpProgInfo) As ResultadoExecucao Implements IControlePermissao.GravarPemissaoGrupoUsuarios
+    Public Function GravarPemissaoGrupoUsuarios(ByVal Info As GrpProgInfo) As ResultadoExecucao
 
         Try
 
@@ -1077,7 +1077,7 @@ Public Class GerPermissoes
     Public Function FiltrarObrasPorPermissao(ByVal usuario As String,
                                              ByVal programa As String,
                                              ByVal permissao As EnumPermissaoUAU,
-                                             ByVal empresaObra As String) As String Implements IControlePermissao.FiltrarObrasPorPermissao
+                                             ByVal empresaObra As String) As String
         Try
             Dim filtro As String = String.Empty
             Dim temPermissao As Boolean
@@ -1115,7 +1115,7 @@ Public Class GerPermissoes
     ''' <param name="strCodPrograma"></param>
     ''' <returns>String</returns>
     ''' <remarks></remarks>
-    Public Function ConsultarModuloDoPrograma(ByVal strCodPrograma As String) As String Implements IControlePermissao.ConsultarModuloDoPrograma
+    Public Function ConsultarModuloDoPrograma(ByVal strCodPrograma As String) As String
 
         ' Entidade de programas
         Dim Clprog As New Programas

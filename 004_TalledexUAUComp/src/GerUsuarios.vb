@@ -5,7 +5,7 @@ Imports System.Collections.Specialized
 Imports DadosPadraoGerenciadoras
 Imports Talledex.UAU.Seguranca.Interfaces.Gerenciadoras
 Imports Talledex.UAU.Injector.Clientes
-Imports ADODB = UAUADODB
+Imports UAUADODB
 
 ''' <summary>
 ''' COM-visible component. Instances hold no state beyond the dispose flag, and every method creates
@@ -364,7 +364,7 @@ Public Class GerUsuarios
 
     End Function
 
-    Public Function ConsultarUsuarioPorLogin(ByVal login As String, ByVal loginAD As Boolean) As ADODB.Recordset Implements IGerUsuarios.ConsultarUsuarioPorLogin
+    Public Function ConsultarUsuarioPorLogin(ByVal login As String, ByVal loginAD As Boolean) As UAUADODB.Recordset Implements IGerUsuarios.ConsultarUsuarioPorLogin
         Dim objUsuario As Talledex.UAU.Repositorio.Usuarios
         Dim strSql As String = String.Empty
         Dim listAtributos As New ListDictionary

@@ -3088,7 +3088,7 @@ WHERE  class = 1
     End Function
 
     Public Shared Function RemoveCRLF(ByVal strTexto As String, Optional ByVal blnRemoveTab As Boolean = False, Optional ByVal blnTRIM As Boolean = True, Optional ByVal blnRemoverTodoLF As Boolean = False) As String
-        Dim lngPos As Long
+        Dim lngPos As Integer
 
         ' Each CR is removed and a space is added at the end of the text, and also at the start
         ' when the text has no LF. LFs then become spaces, or are removed with blnRemoverTodoLF.

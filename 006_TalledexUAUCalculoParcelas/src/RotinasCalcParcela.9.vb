@@ -85,8 +85,8 @@ Partial Public Class RotinasCalcParcela
                 Exit Sub
             End If
 
-            If dataInicio = MetodosGerais.RetornaInicioFimMes(Enumeradores.TipoDataRetorno.FimDoMes, dataInicio) Then 'Último dia do mês
-                dataSegundoJurosRet = MetodosGerais.RetornaInicioFimMes(Enumeradores.TipoDataRetorno.FimDoMes, dataSegundoJuros)
+            If dataInicio = MetodosGerais.RetornaInicioFimMes(Enumeradores.TipoDataRetorno.FinalMes, dataInicio) Then 'Último dia do mês
+                dataSegundoJurosRet = MetodosGerais.RetornaInicioFimMes(Enumeradores.TipoDataRetorno.FinalMes, dataSegundoJuros)
             Else
                 'Tenta tirar as proporcionais pelo dia da data de inicialização do Item
                 Dim stringData As String = String.Format("{0:00}/{1:00}/{2:0000}", dataInicio.Day, dataSegundoJuros.Month, dataSegundoJuros.Year)
@@ -95,7 +95,7 @@ Partial Public Class RotinasCalcParcela
                 If IsDate(stringData) Then
                     dataSegundoJurosRet = New Date(dataSegundoJuros.Year, dataSegundoJuros.Month, dataInicio.Day)
                 Else
-                    dataSegundoJurosRet = MetodosGerais.RetornaInicioFimMes(Enumeradores.TipoDataRetorno.FimDoMes, dataSegundoJuros)
+                    dataSegundoJurosRet = MetodosGerais.RetornaInicioFimMes(Enumeradores.TipoDataRetorno.FinalMes, dataSegundoJuros)
                 End If
             End If
         Catch ex As Exception

@@ -7,7 +7,7 @@ Imports UAUWeb_Configurador.PortalUauWebSite
 ''' <summary>
 ''' Scans every IIS application's virtual directories for installed APIs, keeps those whose version
 ''' is older than the package in the Modulos folder and that allow automatic updating, sends them to
-''' the update service over a named pipe, and writes each outcome to the Windows event log.
+''' the update service over net.tcp, and writes each outcome to the Windows event log.
 ''' </summary>
 Public Class AtualizadorUauWeb
     Const DIRETORIO_VIRTUAL As String = "uauAPI"
@@ -125,7 +125,8 @@ Public Class AtualizadorUauWeb
             For Each Site As PortalUAU_WS In listaSites.ObterArrayPortalUauWs
                 ' A site whose check fails is left out of the update, but its result is still
                 ' logged.
-                resultado = servicos.VerificarGerModulos(Site.DirFisico & "\bin\Atualizador")
+                Dim resultadoServicos As Dradevio.Utils.ResultadoExecucao = servicos.VerificarGerModulos(Site.DirFisico & "\bin\Atualizador")
+                resultado = New Talledex.UAU.Comp.ResultadoExecucao With {.Sucesso = resultadoServicos.Sucesso, .Mensagem = resultadoServicos.Mensagem}
 
                 If resultado.Sucesso = True Then
                     listaSitesValida.AdicionarPortalUauWs(Site)

@@ -159,7 +159,8 @@ Public Class Configurador
             bar.Text = "Verificando instalação do Serviço GerModulosUAU."
 
             'Verificando instalação do GerModulos
-            resultado = servico.VerificarGerModulos(Path.GetDirectoryName(config.FilePath).TrimEnd("\") & "\bin\" & DIRETORIO_ATUALIZACAO)
+            Dim resultadoServico As Dradevio.Utils.ResultadoExecucao = servico.VerificarGerModulos(Path.GetDirectoryName(config.FilePath).TrimEnd("\") & "\bin\" & DIRETORIO_ATUALIZACAO)
+            resultado = New Talledex.UAU.Comp.ResultadoExecucao With {.Sucesso = resultadoServico.Sucesso, .Mensagem = resultadoServico.Mensagem}
             If resultado.Sucesso = False Then
                 myBulder.AppendLine("<tr><td style='color:red'>Erro na verificação da instalação do Serviço GerModulosUAU</font></td></tr>")
                 myBulder.AppendLine("<tr><td style='color:red'>- Verifique se o serviço UAUGerModuloSvc está instalado!<br><br></font></td></tr>")

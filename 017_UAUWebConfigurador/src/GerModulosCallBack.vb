@@ -1,5 +1,5 @@
 ''' <summary>
-''' Receives the calls the service makes back over the duplex pipe and raises them as events. Each
+''' Receives the calls the service makes back over the duplex channel and raises them as events. Each
 ''' channel created in WcfAtualizarUauWebClient gets its own instance.
 ''' </summary>
 Public Class GerModulosCallBack

@@ -2,7 +2,7 @@ Imports System.ServiceModel
 Imports UAUWeb_Configurador.PortalUauWebSite
 
 ''' <summary>
-''' Wraps two duplex named-pipe proxies. Each Criar method must run before the calls that use its
+''' Wraps two duplex net.tcp proxies. Each Criar method must run before the calls that use its
 ''' proxy; until then that field is Nothing.
 ''' </summary>
 Public Class WcfAtualizarUauWebClient
@@ -23,14 +23,14 @@ Public Class WcfAtualizarUauWebClient
     Public Function CriarCanalComunicacaoGerModuloSVC() As String
         Try
             Dim callBack As New GerModulosCallBack
-            Dim Tcp As New NetNamedPipeBinding()
+            Dim Tcp As New NetTcpBinding(SecurityMode.None)
 
             ' Both timeouts are 1 hour 30 minutes. The send timeout bounds how long a call such as
             ' IniciarAtualizacao waits for the service's reply.
             Tcp.ReceiveTimeout = New TimeSpan(1, 30, 0)
             Tcp.SendTimeout = New TimeSpan(1, 30, 0)
             ' The address must match the endpoint the update service listens on.
-            Dim canal As New DuplexChannelFactory(Of IAtualizarUauWeb)(callBack, Tcp, New EndpointAddress("net.pipe://localhost/GerModulosSvc/AtualizarUauWeb"))
+            Dim canal As New DuplexChannelFactory(Of IAtualizarUauWeb)(callBack, Tcp, New EndpointAddress("net.tcp://localhost:8733/GerModulosSvc/AtualizarUauWeb"))
             AtualizadorUauWeb = canal.CreateChannel
             Return ""
         Catch ex As Exception
@@ -45,11 +45,11 @@ Public Class WcfAtualizarUauWebClient
     Public Function CriarCanalComunicacaoMonitorUAUSvc() As String
         Try
             Dim callBack As New GerModulosCallBack
-            Dim Tcp As New NetNamedPipeBinding()
+            Dim Tcp As New NetTcpBinding(SecurityMode.None)
 
             Tcp.ReceiveTimeout = New TimeSpan(1, 30, 0)
             Tcp.SendTimeout = New TimeSpan(1, 30, 0)
-            Dim canal As New DuplexChannelFactory(Of IAtualizadorGerModulosSvc)(callBack, Tcp, New EndpointAddress("net.pipe://localhost/MonitorUAUsvc/AtualizadorGerModulosSvc"))
+            Dim canal As New DuplexChannelFactory(Of IAtualizadorGerModulosSvc)(callBack, Tcp, New EndpointAddress("net.tcp://localhost:8736/MonitorUAUsvc/AtualizadorGerModulosSvc"))
             AtualizadorGermodulos = canal.CreateChannel
             Return ""
         Catch ex As Exception

@@ -6,7 +6,7 @@ Imports System.IO
 Partial Public Class GerVendaCarteira
     Implements Talledex.UAU.ContratosVendas.Proxy.IRenegVendaCarteiraProxy
 
-    Public Function ProcessarArquivoRetornoCNAB444(strCaminhoArquivo As String, ByRef strMensagemRetorno As String, idEvento As Integer, ByRef statusProcessamento As Boolean) As Boolean Implements Talledex.UAU.ContratosVendas.Proxy.IRenegVendaCarteiraProxy.ProcessarArquivoRetornoCNAB444
+    Public Function ProcessarArquivoRetornoCNAB444(strCaminhoArquivo As String, ByRef strMensagemRetorno As String, idEvento As Integer, ByRef statusProcessamento As Boolean) As Boolean
         Dim DtTabela As New DataTable("TabelaOcorrencias")
         Dim dbSql As SqlClientEntity = New SqlClientEntity()
         Dim strConteudoArquivo As New StringBuilder

@@ -337,7 +337,7 @@ Partial Public Class GerVendaCarteira
 #End Region
 
 #Region "Manutenção Venda Carteira | Recebimento"
-    Public Sub ManutencaoVendaCarteiraCessaoDeDireito(ByVal empresa As Short, ByVal obra As String, ByVal numVend As Integer, ByVal numVendNova As Integer, Optional aguardaAprovacao As Boolean = True) Implements Proxy.IRenegVendaCarteiraProxy.ManutencaoVendaCarteiraCessaoDeDireito
+    Public Sub ManutencaoVendaCarteiraCessaoDeDireito(ByVal empresa As Short, ByVal obra As String, ByVal numVend As Integer, ByVal numVendNova As Integer, Optional aguardaAprovacao As Boolean = True)
         Dim venRecebimento As Recebimentos.Interfaces.IVendaCarteiraRecebimento
 
         Try
@@ -354,7 +354,7 @@ Partial Public Class GerVendaCarteira
         End Try
     End Sub
 
-    Public Sub ManutencaoVendaCarteiraDevolucaoParcial(ByVal empresa As Short, ByVal obra As String, ByVal numVend As Integer, ByVal numParc As Integer, numParcGer As Integer, tipo As String, ByVal numParcNovo As Integer, numParcGerNovo As Integer, ByVal valorNovaParcela As Decimal) Implements Proxy.IRenegVendaCarteiraProxy.ManutencaoVendaCarteiraDevolucaoParcial
+    Public Sub ManutencaoVendaCarteiraDevolucaoParcial(ByVal empresa As Short, ByVal obra As String, ByVal numVend As Integer, ByVal numParc As Integer, numParcGer As Integer, tipo As String, ByVal numParcNovo As Integer, numParcGerNovo As Integer, ByVal valorNovaParcela As Decimal)
         Dim venRecebimento As Recebimentos.Interfaces.IVendaCarteiraRecebimento
 
         Try
@@ -369,7 +369,7 @@ Partial Public Class GerVendaCarteira
         End Try
     End Sub
 
-    Public Sub ManutencaoVendaCarteiraDistrato(ByVal empresa As Short, ByVal obra As String, ByVal numVend As Integer, ByVal manutencao As Byte) Implements Proxy.IRenegVendaCarteiraProxy.ManutencaoVendaCarteiraDistrato
+    Public Sub ManutencaoVendaCarteiraDistrato(ByVal empresa As Short, ByVal obra As String, ByVal numVend As Integer, ByVal manutencao As Byte)
         Dim venRecebimento As Recebimentos.Interfaces.IVendaCarteiraRecebimento
 
         Try
@@ -383,7 +383,7 @@ Partial Public Class GerVendaCarteira
 
     End Sub
 
-    Public Sub ManutencaoVendaCarteiraRecebimentoParcial(ByVal empresa As Short, ByVal obra As String, ByVal numVend As Integer, ByVal numParc As Integer, ByVal numParcGer As Integer, ByVal tipo As String, ByVal numParcNovo As Integer, ByVal numParcGerNovo As Integer, ByVal valorNovaParcela As Decimal, ByVal novoTipoParc As String) Implements Proxy.IRenegVendaCarteiraProxy.ManutencaoVendaCarteiraRecebimentoParcial
+    Public Sub ManutencaoVendaCarteiraRecebimentoParcial(ByVal empresa As Short, ByVal obra As String, ByVal numVend As Integer, ByVal numParc As Integer, ByVal numParcGer As Integer, ByVal tipo As String, ByVal numParcNovo As Integer, ByVal numParcGerNovo As Integer, ByVal valorNovaParcela As Decimal, ByVal novoTipoParc As String)
         Dim venRecebimento As Recebimentos.Interfaces.IVendaCarteiraRecebimento
 
         Try
@@ -411,7 +411,7 @@ Partial Public Class GerVendaCarteira
         End Try
     End Sub
 
-    Public Function VendaEmVendaCarteira(chaveParcela As String) As Boolean Implements Proxy.IRenegVendaCarteiraProxy.VendaEmVendaCarteira
+    Public Function VendaEmVendaCarteira(chaveParcela As String) As Boolean
         Dim venRecebimento As Recebimentos.Interfaces.IVendaCarteiraRecebimento
 
         Try
@@ -425,7 +425,7 @@ Partial Public Class GerVendaCarteira
 
 #Region "Tratar Parcelas Renegociação"
 
-    Public Function PodeRenegociarParcela(ByRef logRenegociacao As String) As Boolean Implements Proxy.IRenegVendaCarteiraProxy.PodeRenegociarParcela
+    Public Function PodeRenegociarParcela(ByRef logRenegociacao As String) As Boolean
         Dim repVcrr = New Repositorio.VendaCarteiraReceberRecebida
         Dim rst As Recordset
         Dim query As New Text.StringBuilder
@@ -543,11 +543,11 @@ Partial Public Class GerVendaCarteira
     ''' The "#" prefix makes this a SQL Server local temporary table, visible only to the
     ''' session that created it and dropped when that session ends.
     ''' </summary>
-    Public Function TabTempRenegociacao() As String Implements Proxy.IRenegVendaCarteiraProxy.TabTempRenegociacao
+    Public Function TabTempRenegociacao() As String
         Return "#TabTempRenegociacao"
     End Function
 
-    Public Function ValidarParcelaRenegociacaoVendaCarteira() As ResultadoExecucao Implements Proxy.IRenegVendaCarteiraProxy.ValidarParcelaRenegociacaoVendaCarteira
+    Public Function ValidarParcelaRenegociacaoVendaCarteira() As ResultadoExecucao
         Dim ret As ResultadoExecucao
         Dim repVc As Repositorio.VendaCarteira
         Dim rst As Recordset
@@ -612,7 +612,7 @@ Empresa: {rst.Fields("Empresa_vc").Value}")
 
     End Function
 
-    Public Function CamposTabTempRenegociacao() As String Implements Proxy.IRenegVendaCarteiraProxy.CamposTabTempRenegociacao
+    Public Function CamposTabTempRenegociacao() As String
         ' Column list for creating the temporary table, which the joins in this class read by
         ' these names. The explicit collation makes the Obra and Tipo comparisons case- and
         ' accent-insensitive whatever the tempdb default is. Values longer than 5 and 3

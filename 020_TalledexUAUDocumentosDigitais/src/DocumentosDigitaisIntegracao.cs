@@ -16,11 +16,11 @@ using Talledex.UAU.Dal.Interfaces.Dto;
 using Talledex.UAU.Dal.Interfaces.Entity;
 using Talledex.UAU.DocumentosDigitais.Interfaces.AssineOnline;
 using Talledex.UAU.DocumentosDigitais.Interfaces.ClickSign;
-using Talledex.UAU.Helpers.Sistema.UAUInfra;
+using static Talledex.UAU.Helpers.Sistema.UAUInfra;
 using Talledex.UAU.DocumentosDigitais.Interfaces.DocuSign;
-using Talledex.UAU.DocumentosDigitais.DocuSign.Envelopes;
-using Talledex.UAU.DocumentosDigitais.ClickSign.Envelopes;
-using Talledex.UAU.DocumentosDigitais.AssineOnline.Envelopes;
+using static Talledex.UAU.DocumentosDigitais.DocuSign.Envelopes;
+using static Talledex.UAU.DocumentosDigitais.ClickSign.Envelopes;
+using static Talledex.UAU.DocumentosDigitais.AssineOnline.Envelopes;
 
 namespace Talledex.UAU.DocumentosDigitais
 {
@@ -273,7 +273,7 @@ namespace Talledex.UAU.DocumentosDigitais
 
         public bool ExisteUauApi()
         {
-            return FabricaServicos.CriarInstanciaObjeto<IConfiguracao>().ExisteUauApiAtiva();
+            return FabricaServicos.CriarInstanciaObjeto<Talledex.UAU.Seguranca.Interfaces.UauAPIs.IConfiguracao>().ExisteUauApiAtiva();
         }
         public List<DTODocumentosDigitais> ConsultarDocumentosDigitaisAtivos()
         {

@@ -181,12 +181,16 @@ Partial Public Class AtualizacaoInsumosEmLote
 #End Region
 
 
-    Private Class CampoInsumo
+    ' The other part of CampoInsumo, with its columns, stands in AtualizacaoInsumosEmLote.vb.
+    Partial Class CampoInsumo
         Public NomeOriginal As String
         Public NomeNormalizado As String
         Public Comentario As String
         Public Alterar As Boolean
         Public CampoAusenteNaPlanilha As Boolean
+
+        Public Sub New()
+        End Sub
     End Class
 
 End Class

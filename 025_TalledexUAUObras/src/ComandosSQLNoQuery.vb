@@ -27,7 +27,7 @@ Public Class ComandosSQLNoQuery
             Dim resultado As New Text.StringBuilder
             For Each linha In _listaComando
 
-                For Each sql In linha.Split(";")
+                For Each sql As String In linha.Split(";")
 
                     If String.IsNullOrWhiteSpace(sql) = False Then
                         resultado.AppendLine(sql.Trim & ";")

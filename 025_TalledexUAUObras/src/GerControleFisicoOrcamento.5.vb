@@ -210,8 +210,8 @@ Partial Public Class GerControleFisicoOrcamento
                 ' Progress is only reported when Cont lands exactly on a multiple of the step, so
                 ' the last items after the final multiple raise no event.
                 If Cont = (ContMessage * farinhaPorcentagem) Then
-                    ' EventosStatusProcessamentoControleFisicoValue must be assigned before this
-                    ' runs whenever the list has 5 or more items.
+                    ' EventosStatusProcessamentoControleFisicoValue is created with the class, so it is
+                    ' there whenever the list has 5 or more items.
                     EventosStatusProcessamentoControleFisicoValue.onExecutarAcao("Calculado a quantidade total de consumo Do item " & _itemControleObraInfo.CodIns_icfo & " com controle  físico...", Cont, _QtdeListaItem)
                     ContMessage += 1
                 End If

@@ -15,11 +15,14 @@ Imports Talledex.UAU.Obras.Localizacao
 
 Partial Public Class GerControleFisicoOrcamento
 
+    ' EventosStatusProcessamentoControleFisicoValue stands once, created with the class, in GerControleFisicoOrcamento.vb.
+#If False Then
     ''' <summary>
     ''' Progress sink used by every method here without a null check. It must be assigned before any
     ''' list of 6 or more items is processed.
     ''' </summary>
     Private EventosStatusProcessamentoControleFisicoValue As Eventos.ObrasEventos
+#End If
 
 #Region "Métodos Públicos"
     ''' <summary>

@@ -12,7 +12,10 @@ Imports Newtonsoft.Json
 
 <ComClass()>
 Partial Public Class GerControleFisicoOrcamento
+    ' The interface _GerControleFisicoOrcamento that ComClass declares is implemented by the class already; a class can't inherit it.
+#If False Then
     Inherits _GerControleFisicoOrcamento
+#End If
     Implements IDisposable
 
     Public listaInsumosParaValidarLFF As New List(Of DTOInsumosValidarLFF)

@@ -27,7 +27,10 @@ Partial Public Class GerFechamentoMes
     'parametro do metodo FechamentoAutomaticoProUAU
 #End Region
 
+    ' usuario stands once, over _usuario, in GerFechamentoMes.vb.
+#If False Then
     Public Property usuario As String
+#End If
 
 #Region "Métodos"
 

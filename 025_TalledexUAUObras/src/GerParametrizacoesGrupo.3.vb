@@ -5,7 +5,10 @@ Imports System.Linq
 Imports System.Text
 Imports UAU.Dal.Interfaces
 Imports UAU.TeldeLin.Login.Helpers
+' ADODB is the stand-in's own namespace, whose objects are the UAUADODB ones; an alias of that name can't stand beside it.
+#If False Then
 Imports ADODB = UAUADODB
+#End If
 
 Imports Talledex.UAU.Comp
 Imports Talledex.UAU.DAL

@@ -336,6 +336,8 @@ Partial Public Class GerPlanejamentoObra
 
     End Sub
 
+    ' MontaListaProcessos stands once, in GerPlanejamentoObra.6.vb.
+#If False Then
     ''' <summary>
     ''' Turns a comma-separated process list into the body of an SQL IN list, without the
     ''' parentheses. Item order is kept, and duplicates are not removed.
@@ -368,5 +370,6 @@ Partial Public Class GerPlanejamentoObra
         ' an empty list.
         Return String.Join(",", itens)
     End Function
+#End If
 
 End Class

@@ -5,7 +5,10 @@ Imports UAUADODB
 
 <ComClass()>
 Partial Public Class GerSi
+    ' The interface _GerSi that ComClass declares is implemented by the class already; a class can't inherit it.
+#If False Then
     Inherits _GerSi
+#End If
     Implements IDisposable
 
     Private _listaInsumosMedicao As New List(Of String)

@@ -205,6 +205,8 @@ Partial Public Class GerSiAprov
 
     End Function
 
+    ' InfoProcessoPaiEFilhos stands once, as the class in GerSiAprov.12.vb.
+#If False Then
     ''' <summary>
     ''' Esta estrutura será responsável por fazer a ligação entre os processos aninhados (pai, filhos, filhos de filhos, e etc).
     ''' </summary>
@@ -216,6 +218,7 @@ Partial Public Class GerSiAprov
         Dim TotalDesconto As Double
         Dim TotalAcrescimo As Double
     End Structure
+#End If
 
     ''' <summary>
     ''' Totals pending requests for the same product, contract, item, service and input from the

@@ -2,7 +2,10 @@
 
 Imports System.Collections.Generic
 Imports System.ComponentModel
+' System.EventHandler is a delegate, which Imports can't name.
+#If False Then
 Imports System.EventHandler
+#End If
 Imports System.Exception
 Imports System.Transactions
 Imports Talledex.UAU.Comp

@@ -562,6 +562,8 @@ WHERE ABS(ISNULL(Desembolso.VALOR,0) - CustoTotal) >= 0.02 "
 
     End Function
 
+    ' TextoLiteralSql stands once, in GeracaoComposicaoReal.5.vb.
+#If False Then
     ''' <summary>
     ''' Doubles single quotes so the value can sit inside a quoted SQL literal. Nothing and
     ''' DBNull become an empty string.
@@ -569,4 +571,5 @@ WHERE ABS(ISNULL(Desembolso.VALOR,0) - CustoTotal) >= 0.02 "
     Private Shared Function TextoLiteralSql(ByVal valor As Object) As String
         Return Convert.ToString(valor).Replace("'", "''")
     End Function
+#End If
 End Class

@@ -6,7 +6,10 @@ Partial Public Class MedicaoContrato
 #Region "Properties"
     Implements IDisposable
 
+    ' iterator stands once, in MedicaoContrato.vb.
+#If False Then
     Private iterator As Integer
+#End If
 
 #End Region
 

@@ -18,7 +18,10 @@ Imports UAU.Reports.Services
 
 
 Partial Public Class MedicaoContrato
+    ' The interface _MedicaoContrato that ComClass declares is implemented by the class already; a class can't inherit it.
+#If False Then
     Inherits MedicaoContrato._MedicaoContrato
+#End If
     Implements IDisposable
 
     ''' <summary>

@@ -123,7 +123,7 @@ Partial Public Class ProjecaoSI
 #End Region
 
     'Regera as SI's do processo de pagamento passado por parâmetro, a partir dos períodos lidos dos itens já existentes, considerando as alterações feitas no processo de pagamento
-    Public Function GerarSI(processo As Comp.ProcessoPagamento, usuario As String, moedaAtiva As String) As Comp.ResultadoExecucao
+    Public Overloads Function GerarSI(processo As Comp.ProcessoPagamento, usuario As String, moedaAtiva As String) As Comp.ResultadoExecucao
         Dim resultado As New Comp.ResultadoExecucao
         Dim atualizarSIBaseAprov As New GerSiAprov
         ' A single separate instance is reused for every period, so the check after the loops sees

@@ -20,7 +20,7 @@ Partial Public Class TransferenciaCustoPedidos
 
                 ' Only this order's items are kept, matched by order number.
                 tempListaItensPedidoSi = (From itemPedSi In _listaItemPedSi
-                                          Where itemPedSi.NumPedido_pedsi = pedido.NumPedido_pedc
+                                          Where itemPedSi.NumPedido_pedsi = pedido.Cod_ped
                                           ).ToList()
 
                 For Each itemPedidoSI In tempListaItensPedidoSi
@@ -39,7 +39,7 @@ Partial Public Class TransferenciaCustoPedidos
                 Next
 
                 'Obtem as cotacoes do pedido 
-                tempNumsCotacoes = String.Join(",", _listaItensCotTemp.Where(Function(ItensCot) ItensCot.NumPedido_temp = pedido.NumPedido_pedc).Select(Function(ItensCot) (ItensCot.Cotacao_temp)).ToArray)
+                tempNumsCotacoes = String.Join(",", _listaItensCotTemp.Where(Function(ItensCot) ItensCot.NumPedido_temp = pedido.Cod_ped).Select(Function(ItensCot) (ItensCot.Cotacao_temp)).ToArray)
                 ' Orders with no quotation join to an empty string and are skipped, so no empty
                 ' entries end up in the split list.
                 If tempNumsCotacoes <> "" Then

@@ -4,7 +4,7 @@ using Talledex.UAU.Dal.Contracts;
 using Talledex.UAU.Dal.Contracts.Services;
 using Talledex.UAU.Dal.Interfaces.Dto;
 using Talledex.UAU.Helpers.Sistema;
-using Talledex.UAU.Helpers.Sistema.UAUInfra;
+using static Talledex.UAU.Helpers.Sistema.UAUInfra;
 using System;
 using System.Collections.Generic;
 using System.Globalization;
@@ -59,7 +59,7 @@ namespace Talledex.UAU.ChavePix
 
             // The check fills local with the refusal text; the same text is passed back on
             // success, so callers should rely on the return value, not on an empty message.
-            if (!UAUPermissao.ValidarPermissaoSemAlerta(PROGRAMA_PERMISSAO, permissao, ref local))
+            if (!UAUPermissao.ValidarPermissaoSemAlerta(PROGRAMA_PERMISSAO, permissao, out local))
             {
                 mensagemRetorno = local;
                 return false;

@@ -40,6 +40,6 @@ namespace Talledex.UAU.Dal.Contracts.Services
         /// <summary>
         /// Each result pairs a fiscal year with the full account matching the reduced account.
         /// </summary>
-        IEnumerable<(int anoExercicio, string contaCompleta)> BuscaContaCompletaPorContaReduzidaSql(int idEmpresa, int anoLanc, int contaReduzida);
+        IEnumerable<(int ContaReduzida, string ContaCompleta)> BuscaContaCompletaPorContaReduzidaSql(int idEmpresa, int anoLanc, int contaReduzida);
     }
 }

@@ -32,7 +32,7 @@ namespace Talledex.UAU.Dal.Contracts.Services
         /// <summary>
         /// Each tuple is unnamed, holding two ints and a string, for the given form and bank.
         /// </summary>
-        List<(int, int, string)> VerificarSeFormaTemTipoPag(string forma, int banco);
+        List<(int numTpe, int codTipo, string descricaoTipo)> VerificarSeFormaTemTipoPag(string forma, int banco);
 
         bool HasConection();
 

@@ -29,7 +29,7 @@ namespace Talledex.UAU.Dal.Contracts.Services
         /// <summary>
         /// Items are passed as nested groups of title identity plus the integrated flag.
         /// </summary>
-        void SetStatusTitulo(IEnumerable<IEnumerable<(string numTit, int numEmp, DateTime dhiAlt, string tipTit, bool integrado)>> itens);
+        void SetStatusTitulo(IEnumerable<IEnumerable<(string Titulo, int EmpresaHCM, DateTime Vencimento, string TipTit, bool ConfirmaTitulo)>> itens);
 
         IEnumerable<IPendenciaFinanceiraHCM> ObtemPendenciasEmpHCMTitulo(string key);
 
@@ -61,7 +61,7 @@ namespace Talledex.UAU.Dal.Contracts.Services
         int RemoverPendenciaGrupo(List<int> idsPendencia);
         int RemoverRateioGrupo(List<int> idsRateios);
 
-        IEnumerable<(short idCif, bool agrupaCNPJ, bool agrupaCategCliente)> BuscaConfigCifAgrupar(IEnumerable<short?> cifList);
+        IEnumerable<(short CodCifHCM, bool AgruparProcesso, bool AgruparComOutrosCIF)> BuscaConfigCifAgrupar(IEnumerable<short?> cifList);
 
         IEnumerable<IPendenciaFinanceiraHCM> ObtenhaPendFinanceiraGrupo(List<short> cif);
 
@@ -88,7 +88,7 @@ namespace Talledex.UAU.Dal.Contracts.Services
 
         bool BancoSuportaPixQrCode(int banco);
         bool BancoSuportaGNRE(int banco);
-        (string orcamento, string serv, string descr) BuscarComposicaoConfigurada(string codServico);
+        (string CodigoServico, string UnidComp, string CodigoServicoFiscal) BuscarComposicaoConfigurada(string codServico);
         bool PodeAlterarTipoForma(int numPend, int? numRat);
 
 

@@ -1,7 +1,7 @@
 Imports System.ServiceModel
 
 ''' <summary>
-''' Client for two local named-pipe services. Call the matching CriarCanal method before any
+''' Client for two local net.tcp services. Call the matching CriarCanal method before any
 ''' operation, or the channel field is Nothing.
 ''' </summary>
 Public Class WcfAtualizarUauWebClient
@@ -29,7 +29,7 @@ Public Class WcfAtualizarUauWebClient
         Try
             Dim GerModulosEvento As New GerModulosCallBack
 
-            Dim bindingGerModulosSVC As New NetNamedPipeBinding
+            Dim bindingGerModulosSVC As New NetTcpBinding(SecurityMode.None)
 
             ' 1 h 30 min = 5,400 s, so a long update call can wait that long for the service's
             ' reply.
@@ -37,10 +37,10 @@ Public Class WcfAtualizarUauWebClient
             bindingGerModulosSVC.SendTimeout = (New TimeSpan(1, 30, 0))
 
             Dim servicoDuplex As DuplexChannelFactory(Of IAtualizarUauWeb) = New DuplexChannelFactory(Of IAtualizarUauWeb)(GerModulosEvento, bindingGerModulosSVC, _
-            New EndpointAddress("net.pipe://localhost/GerModulosSvc/AtualizarUauWeb"))
+            New EndpointAddress("net.tcp://localhost:8733/GerModulosSvc/AtualizarUauWeb"))
 
 
-            ' Creating the channel does not connect. The pipe opens on the first call, so an
+            ' Creating the channel does not connect. The connection opens on the first call, so an
             ' absent service fails there, not here.
             AtualizadorUauWeb = servicoDuplex.CreateChannel()
 
@@ -61,15 +61,15 @@ Public Class WcfAtualizarUauWebClient
         Try
             Dim GerModulosEvento As New GerModulosCallBack
 
-            Dim bindingGerModulosSVC As New NetNamedPipeBinding
+            Dim bindingGerModulosSVC As New NetTcpBinding(SecurityMode.None)
 
             bindingGerModulosSVC.ReceiveTimeout = (New TimeSpan(1, 30, 0))
             bindingGerModulosSVC.SendTimeout = (New TimeSpan(1, 30, 0))
 
-            ' The same timeouts apply to this pipe. Its endpoint belongs to a different local
+            ' The same timeouts apply to this channel. Its endpoint belongs to a different local
             ' service than the one above.
             Dim servicoDuplex As DuplexChannelFactory(Of IAtualizadorGerModulosSvc) = New DuplexChannelFactory(Of IAtualizadorGerModulosSvc)(GerModulosEvento, bindingGerModulosSVC, _
-            New EndpointAddress("net.pipe://localhost/MonitorUAUsvc/AtualizadorGerModulosSvc"))
+            New EndpointAddress("net.tcp://localhost:8736/MonitorUAUsvc/AtualizadorGerModulosSvc"))
 
 
             AtualizadorGermodulos = servicoDuplex.CreateChannel()

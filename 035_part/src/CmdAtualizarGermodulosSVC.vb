@@ -2,7 +2,7 @@ Imports System.Threading
 Imports System.ServiceModel
 
 ''' <summary>
-''' Sends the files listed under F to the local service over a named pipe, and waits while keeping
+''' Sends the files listed under F to the local service over net.tcp, and waits while keeping
 ''' the UI loop running.
 ''' </summary>
 Public Class CmdAtualizarGermodulosSVC
@@ -42,10 +42,10 @@ Public Class CmdAtualizarGermodulosSVC
         Dim CallBack As New GerModulosCallBack
         AddHandler CallBack.EventoOcorrido2, AddressOf NotificaAcao2
 
-        Dim customBinding As NetNamedPipeBinding = New NetNamedPipeBinding()
+        Dim customBinding As NetTcpBinding = New NetTcpBinding(SecurityMode.None)
         ' The service reports progress through the callback object, and this address must match
         ' the one the service listens on.
-        Dim canal As New DuplexChannelFactory(Of IAtualizadorGerModulosSvc)(CallBack, customBinding, New EndpointAddress("net.pipe://localhost/MonitorUAUsvc/AtualizadorGerModulosSvc"))
+        Dim canal As New DuplexChannelFactory(Of IAtualizadorGerModulosSvc)(CallBack, customBinding, New EndpointAddress("net.tcp://localhost:8736/MonitorUAUsvc/AtualizadorGerModulosSvc"))
         Me.MonitorUAUSVC = canal.CreateChannel
 
         OnExecutarAcao("Iniciando Atualização do UAUGerModulos")

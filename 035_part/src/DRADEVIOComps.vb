@@ -2,7 +2,7 @@ Imports System.ServiceModel
 Imports System.Runtime.Serialization
 
 ''' <summary>
-''' Members cross the pipe only because they carry EnumMember, so a new member needs the attribute
+''' Members cross the channel only because they carry EnumMember, so a new member needs the attribute
 ''' too.
 ''' </summary>
 <DataContractAttribute()> _
@@ -49,8 +49,8 @@ Public Class AcaoDetalhes
     ''' Nothing.
     ''' </summary>
     Private _arquivoInfo As ArquivoInfo
-    <DataMember()> _
-    Private _tipo As TipoAcaoNoficada
+    <DataMember(Name:="Tipo")> _
+    Private _tipo As Integer
     <DataMember()> _
     Private _acao As String
     <DataMember()> _

@@ -5,7 +5,7 @@ Imports System.Threading
 ''' Service callbacks arrive through IWCFClientCallback. The duplex channel needs a session, so the
 ''' service side must declare the same contract shape.
 ''' </summary>
-<ServiceContract(CallbackContract:=GetType(IWCFClientCallback), SessionMode:=SessionMode.Required)> _
+<ServiceContract(Name:="IExecutaSetupUAU", CallbackContract:=GetType(IWCFClientCallback), SessionMode:=SessionMode.Required)> _
 Public Interface IExecutaSetupDRADEVIO
 
     <OperationContract()> _
@@ -38,12 +38,12 @@ Public Class WcfExecutaSetupDRADEVIOClient
         Dim Registrador As New GerModulosCallBack
         AddHandler Registrador.EventoOcorrido, AddressOf Me.NotificaAcao
         AddHandler Registrador.EventoOcorrido2, AddressOf Me.NotificaAcao2
-        Dim Binding As New NetNamedPipeBinding
+        Dim Binding As New NetTcpBinding(SecurityMode.None)
         ' 1 hour 30 minutes each way, so a long setup run is not cut off by the binding default.
         Binding.ReceiveTimeout = New TimeSpan(1, 30, 0)
         Binding.SendTimeout = New TimeSpan(1, 30, 0)
 
-        Dim C As New DuplexChannelFactory(Of IExecutaSetupDRADEVIO)(Registrador, Binding, New EndpointAddress("net.pipe://localhost/GerModulosSvc/ExecutaSetupDRADEVIO"))
+        Dim C As New DuplexChannelFactory(Of IExecutaSetupDRADEVIO)(Registrador, Binding, New EndpointAddress("net.tcp://localhost:8734/GerModulosSvc/ExecutaSetupUAU"))
         REgistradorDRADEVIO = C.CreateChannel
         Return ""
 

@@ -5,10 +5,10 @@ Imports System.Threading
 ''' Callbacks arrive through IWCFClientCallback. Both operations share one session, so CopiarArquivo
 ''' runs on the same channel as the registration.
 ''' </summary>
-<ServiceContract(CallbackContract:=GetType(IWCFClientCallback), SessionMode:=SessionMode.Required)> _
+<ServiceContract(Name:="IRegUAUComp", CallbackContract:=GetType(IWCFClientCallback), SessionMode:=SessionMode.Required)> _
 Public Interface IRegDRADEVIOComp
 
-    <OperationContract()> _
+    <OperationContract(Name:="RegistraComponentesUAU")> _
     Function RegistraComponentesDRADEVIO(ByVal Parametros As String) As String
 
     <OperationContract()> _
@@ -35,13 +35,13 @@ Public Class WcfRegCompsClient
         Dim Registrador As New GerModulosCallBack
         AddHandler Registrador.EventoOcorrido, AddressOf Me.NotificaAcao
         AddHandler Registrador.EventoOcorrido2, AddressOf Me.NotificaAcao2
-        Dim Binding As New NetNamedPipeBinding
+        Dim Binding As New NetTcpBinding(SecurityMode.None)
         ' 30 minutes per send and receive, shorter than the 1 hour 30 minutes used by the setup
         ' and update clients.
         Binding.ReceiveTimeout = New TimeSpan(0, 30, 0)
         Binding.SendTimeout = New TimeSpan(0, 30, 0)
 
-        Dim C As New DuplexChannelFactory(Of IRegDRADEVIOComp)(Registrador, Binding, New EndpointAddress("net.pipe://localhost/GerModulosSvc/RegDRADEVIOComp"))
+        Dim C As New DuplexChannelFactory(Of IRegDRADEVIOComp)(Registrador, Binding, New EndpointAddress("net.tcp://localhost:8731/GerModulosSvc/RegUAUComp"))
         REgistradorDRADEVIO = C.CreateChannel
         Return ""
 

@@ -4,7 +4,7 @@ using Amazon.S3.Model;
 using Amazon.S3.Transfer;
 using Talledex.UAU.Infra.Arquivos.Interfaces;
 using Talledex.UAU.Infra.Arquivos.Services.Integracao.Armazenamento;
-using Talledex.UAU.Repositorio.Integracao;
+using static Talledex.UAU.Repositorio.Integracao;
 using System;
 using System.Collections.Generic;
 using System.IO;

@@ -41,6 +41,7 @@ Partial Public Class rptEvolucaoSaldoDevedor
     Private txtSomaPagamentoCEFCliente As GrapeCity.ActiveReports.SectionReportModel.TextBox
     Private txtPrincipalParcela As GrapeCity.ActiveReports.SectionReportModel.TextBox
 
+#If False Then ' the same controls are declared as fields in rptEvolucaoSaldoDevedor.designer.vb and .2.designer.vb
     Private Property imgLogoEmp As GrapeCity.ActiveReports.SectionReportModel.Picture
     Private Property txtHoras As GrapeCity.ActiveReports.SectionReportModel.TextBox
     Private Property txtUsuarioRel As GrapeCity.ActiveReports.SectionReportModel.TextBox
@@ -107,6 +108,7 @@ Partial Public Class rptEvolucaoSaldoDevedor
     Private Property txtDif As GrapeCity.ActiveReports.SectionReportModel.TextBox
     Private Property Line17 As GrapeCity.ActiveReports.SectionReportModel.Line
     Private Property lineVirada As GrapeCity.ActiveReports.SectionReportModel.Line
+#End If
 
 #End Region
 

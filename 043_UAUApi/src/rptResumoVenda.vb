@@ -223,6 +223,7 @@ Partial Public Class rptResumoVenda
     ''' </summary>
     Private totalParcSemDesconto As Double = 0
     Private totalParcComDesconto As Double = 0
+    Private totalDesconto As Double = 0
     Private WithEvents txtEmpresa As GrapeCity.ActiveReports.SectionReportModel.TextBox
     Private WithEvents Line9 As GrapeCity.ActiveReports.SectionReportModel.Line
     Private Line As GrapeCity.ActiveReports.SectionReportModel.Line

@@ -320,7 +320,7 @@ Public Class rptTitularesVendaSub
             If IsDBNull(Fields("TipoPesCliente_CVen").Value) Then Fields("TipoPesCliente_CVen").Value = 0
 
             ' Appending "" turns a null tax ID into an empty string before formatting.
-            txtCpfCnpj.Text = Utilitarios.FormataCpfCnpj(Fields("CpfCnpjCliente_CVen").Value & "", Fields("TipoPesCliente_CVen").Value, False)
+            txtCpfCnpj.Text = Talledex.UAU.Comp.MetodosGerais.FormataCpfCnpj(Fields("CpfCnpjCliente_CVen").Value & "", Fields("TipoPesCliente_CVen").Value, False)
 
             If Fields("EmiteBoleto_CVen").Value Then
                 txtEmiteBoleto.Text = "1 - Sim"

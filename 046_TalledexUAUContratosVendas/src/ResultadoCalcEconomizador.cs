@@ -7,7 +7,7 @@ using Talledex.UAU.Dal.Contracts;
 using Talledex.UAU.Dal.Contracts.Services;
 using Talledex.UAU.Dal.Interfaces.Dto;
 using Talledex.UAU.Dal.Interfaces.Entity;
-using Talledex.UAU.Helpers.Sistema.UAUInfra;
+using static Talledex.UAU.Helpers.Sistema.UAUInfra;
 using Talledex.UAU.Interfaces.Infra.Criptografia;
 using Talledex.UAU.Injector.Clientes;
 using System;

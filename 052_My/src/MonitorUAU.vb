@@ -47,9 +47,9 @@ Public Class MonitorUAU
 
     Protected Overrides Sub OnStart(args As String())
         Dim hostServico As New ServiceHost( _
-    GetType(AtualizadorGerModulosSvc), New Uri() {New Uri("net.pipe://localhost/MonitorUAUsvc")})
+    GetType(AtualizadorGerModulosSvc), New Uri() {New Uri("net.tcp://localhost:8736/MonitorUAUsvc")})
         ' Add a service endpoint 
-        hostServico.AddServiceEndpoint(GetType(IAtualizadorGerModulosSvc), New NetNamedPipeBinding(), "AtualizadorGerModulosSvc")
+        hostServico.AddServiceEndpoint(GetType(IAtualizadorGerModulosSvc), New NetTcpBinding(SecurityMode.None), "AtualizadorGerModulosSvc")
 
         ' Open the ServiceHost so incoming calls can be processed.
         hostServico.Open()

@@ -1,3 +1,5 @@
+using Dapper;
+
 namespace Talledex.UAU.Dal.Integracoes.Services.SqlServer
 {
     using Talledex.UAU.Dal.Contracts.Services;
@@ -97,6 +99,20 @@ namespace Talledex.UAU.Dal.Integracoes.Services.SqlServer
             }, new { NumPfh_pfhr = numPfh_pfhr }, UAUTransaction, true, "Num_pfhp, Cod_pes");
 
             return result;
+        }
+
+        /// <summary>
+        /// Of the given pending items, those with apportionments still to process: status 0, 1 or
+        /// 3, as for the pending items themselves (2 is processed).
+        /// </summary>
+        public IEnumerable<int> ObtenhaIdsPendFinanceiraNaoProcessadasComRateio(IEnumerable<int> numPfh_pfhr)
+        {
+            var query = @"SELECT DISTINCT NumPfh_pfhr
+                     FROM PendenciaFinanceiraHCMRateio
+                     WHERE NumPfh_pfhr IN @NumPfh_pfhr
+                        AND Status_pfhr IN (0, 1, 3)";
+
+            return UAUConnection.Query<int>(query, new { NumPfh_pfhr = numPfh_pfhr }, UAUTransaction);
         }
 
         /// <summary>

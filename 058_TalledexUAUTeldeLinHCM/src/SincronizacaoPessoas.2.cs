@@ -49,7 +49,7 @@ namespace Talledex.UAU.TeldeLin.HCM
 
                     AdicioneTotalizador(
                         empresaHCM_iefh,
-                        qtde: pendenciasDepAlter.Count());
+                        qtdTotal: pendenciasDepAlter.Count());
                     // R036DEP is distributed first, so the PENJUD filter below sees only
                     // dependent-event fields before the pension occurrences are merged in.
                     DistribuirPendDep(
@@ -87,7 +87,7 @@ namespace Talledex.UAU.TeldeLin.HCM
                 if (pendenciasPJudAlter != null) {
                     AdicioneTotalizador(
                         empresaHCM_iefh,
-                        qtde: pendenciasPJudAlter.Count());
+                        qtdTotal: pendenciasPJudAlter.Count());
 
                     // Distribui as pendências de pensões judiciais dos dependentes
                     DistribuirPendDep(
@@ -135,7 +135,7 @@ namespace Talledex.UAU.TeldeLin.HCM
                     if (pendenciasAlterCPJudChild != null) {
                         AdicioneTotalizador(
                             empresaHCM_iefh,
-                            qtde: pendenciasAlterCPJudChild.Count());
+                            qtdTotal: pendenciasAlterCPJudChild.Count());
 
                         // Salva instâcia em lista para processar o emaparelhamento de colaborador quando não existir
                         var pendenciasAlterCPJudChildList = pendenciasAlterCPJudChild.ToList();
@@ -199,7 +199,7 @@ namespace Talledex.UAU.TeldeLin.HCM
 
                         AdicioneTotalizador(
                             empresaHCM_iefh,
-                            qtde: pendenciasAlterCPixChild.Count());
+                            qtdTotal: pendenciasAlterCPixChild.Count());
 
                         // Salva instâcia em lista para processar o emaparelhamento de colaborador quando não existir
                         var pendenciasAlterCPjMix = pendenciasAlterCPixChild.ToList();

@@ -9,12 +9,15 @@ using Talledex.UAU.TeldeLin.Senior.UsuariosHcm;
 using System;
 using System.Collections.Generic;
 using System.Linq;
+using ParesDicionario = System.Collections.Generic.Dictionary<string, string>;
 
 namespace Talledex.UAU.TeldeLin.HCM
 {
     internal partial class SincronizacaoPessoas : SincronizadorHCM, ISincronizacaoPessoas
     {
+#if false // repeats the field declared in SincronizacaoPessoas.cs
         Dictionary<int, bool> EmpresasHist;
+#endif
 
         /// <summary>
         /// Executa a ação do 3º passo da sincronização que é a alteração dos registros no UAU

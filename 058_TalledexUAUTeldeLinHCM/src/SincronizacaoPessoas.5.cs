@@ -128,8 +128,8 @@ namespace Talledex.UAU.TeldeLin.HCM
                             // through the employee or complement tables are dropped here. This
                             // leaves those fields to be filled only from R034CON and R034PIX,
                             // which are fetched next.
-                            funcionario.campo.RemoveAll(y => CampoTabelaTrataLista("R034CON", y.nome, enviarExtraEsporadico: true)
-                                                          || CampoTabelaTrataLista("R034PIX", y.nome, enviarExtraEsporadico: true));
+                            funcionario.campo.RemoveAll(y => CampoTabelaTrataLista("R034CON", y.nome, exactKey: true)
+                                                          || CampoTabelaTrataLista("R034PIX", y.nome, exactKey: true));
                         }
                     }
                     PendenciasR034Con = Webservice.ConsultarPendencias("R034CON", $@"NUMEMP = {empresaHCM_iefh}",

@@ -24,7 +24,7 @@ namespace Talledex.UAU.TeldeLin.HCM
 
         #region Objetos em memória
 
-        List<(string cpf, int codigo, byte tipcol, byte tipCad)> CacheCpfCodigo = new ();
+        List<(string cpf, int codigo, byte atInativo, byte intExterno)> CacheCpfCodigo = new ();
 
         List<Dal.Interfaces.Entity.IPessoasVinculoHCM> PessoasVinculoHCMs = new ();
         List<Dal.Interfaces.Dto.IDtoPessoasVinculoHCMDep> PessoasVinculoHCMDeps = new ();

@@ -1,5 +1,6 @@
 using Talledex.UAU.Common.CommonHelper;
 using Talledex.UAU.Dal.Contracts;
+using Talledex.UAU.Dal.Contracts.Services;
 using Talledex.UAU.Dal.Entity.Models;
 using Talledex.UAU.Dal.Interfaces.Entity;
 using Talledex.UAU.Injector.Clientes;

@@ -174,9 +174,9 @@ namespace Talledex.UAU.TeldeLin.HCM
             // uses the group's site and the full title value. Both values are read with .Value and
             // must not be null.
             if (pend.CodRateio.HasValue)
-                srv.RetornaConfigPgtoBanco(itemGrupo.Empresa, ratAtual.CodCcu_pfhr, user, ratAtual.ValRat_pfhr.Value, itemPaga.CodForn_pfhp, ref tipoChq, ref formaPgto, ref tipoPgto, ref numBanco, ref contaBanco, ref convenio);
+                srv.RetornaConfigPgtoBanco(itemGrupo.Empresa, ratAtual.CodCcu_pfhr, user, (double)ratAtual.ValRat_pfhr.Value, itemPaga.CodForn_pfhp, ref tipoChq, ref formaPgto, ref tipoPgto, ref numBanco, ref contaBanco, ref convenio);
             else
-                srv.RetornaConfigPgtoBanco(itemGrupo.Empresa, itemGrupo.Obra, user, pAtual.ValTit_pfh.Value, itemPaga.CodForn_pfhp, ref tipoChq, ref formaPgto, ref tipoPgto, ref numBanco, ref contaBanco, ref convenio);
+                srv.RetornaConfigPgtoBanco(itemGrupo.Empresa, itemGrupo.Obra, user, (double)pAtual.ValTit_pfh.Value, itemPaga.CodForn_pfhp, ref tipoChq, ref formaPgto, ref tipoPgto, ref numBanco, ref contaBanco, ref convenio);
 
             return (tipoChq, formaPgto, tipoPgto, numBanco, contaBanco, convenio);
         }

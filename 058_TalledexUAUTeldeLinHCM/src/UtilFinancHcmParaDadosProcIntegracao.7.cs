@@ -13,7 +13,9 @@ using Talledex.UAU.TeldeLin.HCM.Entity;
 using Talledex.UAU.TeldeLin.HCM.Interfaces;
 using Talledex.UAU.TeldeLin.HCM.Proxy;
 using Talledex.UAU.TeldeLin.HCM.Services.Helpers;
+#if false // no type of that name stands in this version; nothing of it is used
 using static Talledex.UAU.TeldeLin.HCM.Interfaces.ITeConvHcm;
+#endif
 
 namespace Talledex.UAU.TeldeLin.HCM
 {

@@ -51,7 +51,7 @@ namespace Talledex.UAU.TeldeLin.HCM
                     bool continua = false;
                     // Only items whose HCM title status is Confirmado go on. Any other status is
                     // logged against the item and dropped.
-                    if (x.StatusTituloHCM_pfh != (int)EnumStatusTituloHCM.Confirmado)
+                    if (x.StatusTituloHCM_pfh != (int)EnumStatusTituloHCM.CONFIRMADO)
                     {
                         GerarLogErroProcesso(x.Num_pfh, false,
                             "Não é possível gerar processo no UAU pois a pendência financeira não está com status do título HCM Confirmado (Status atual: {0} - Pendente).",
@@ -98,7 +98,7 @@ namespace Talledex.UAU.TeldeLin.HCM
             IInsumosVinculoHCM planObraPrincipal;
             // An item with no split rows uses its own cost centre and is keyed by Num_pfh. Items
             // with splits get one entry per split, using that split's cost centre.
-            if (!pendenciaFinanceiraHCMRateio.Exists(y => y.Num_pfh == x.Num_pfh))
+            if (!pendenciaFinanceiraHCMRateio.Exists(y => y.NumPfh_pfhr == x.Num_pfh))
             {
                 // If this returns null, planejamentosObra stays null and continuar stays false.
                 // The caller would then go on with a null dictionary unless ObtenhaPlanObr has set
@@ -123,7 +123,7 @@ namespace Talledex.UAU.TeldeLin.HCM
                 // Each split is keyed by Num_pfhr, and a repeated split number is looked up only
                 // once. A split that fails is skipped and its continuar is reset. That way one bad
                 // split does not drop the whole item, which can end up with an empty dictionary.
-                foreach (var rateio in pendenciaFinanceiraHCMRateio.Where(y => y.Num_pfh == x.Num_pfh))
+                foreach (var rateio in pendenciaFinanceiraHCMRateio.Where(y => y.NumPfh_pfhr == x.Num_pfh))
                 {
                     if (!planejamentosObra.ContainsKey(rateio.Num_pfhr))
                     {

@@ -80,7 +80,7 @@ namespace Talledex.UAU.TeldeLin.HCM
                         // Control type 1 is reported as QUANTIDADE; such an insumo must resolve to
                         // exactly one planning in the month, while other control types may span
                         // several.
-                        if (compIns.Any(a => a.TipCtl_I == 1) && compIns.Count() > 1)
+                        if (compIns.Any(a => a.TipoInsumo == 1) && compIns.Count() > 1)
                         {
                             GerarLogErroProcesso(
                                 item.Num_pfhr,
@@ -127,7 +127,7 @@ deParaAtual.Empresa_iefh);
                     continuar = true;
                     return list;
                 }
-                if (compIns.Any(a => a.TipCtl_I == 1) && compIns.Count() > 1)
+                if (compIns.Any(a => a.TipoInsumo == 1) && compIns.Count() > 1)
                 {
                     GerarLogErroProcesso(
 x.Num_pfh,
@@ -292,7 +292,7 @@ deParaAtual.Empresa_iefh);
 
             }
             #endregion
-            else if (!pessoaUnica && (EnumTipoFornecedor)paramsProcesso.TipoFornecedor_iph == EnumTipoFornecedor.PessoaDoHCM && codFornecProc == 0)
+            else if (!pessoaUnica && (EnumTipoFornecedor)paramsProcesso.TipoFornecedor_iph == EnumTipoFornecedor.EMPREGADO_TERCEIRO_DEPENDENTE && codFornecProc == 0)
             {
                 GerarLogErroProcesso(
                           x.Num_pfh,
@@ -330,14 +330,14 @@ deParaAtual.Empresa_iefh);
             // Returns 0 when the type needs a fixed supplier that is unset or zero, or when no HCM
             // correspondence exists; callers treat 0 as not found.
             int codFornecProc = 0;
-            if ((EnumTipoFornecedor)paramsProcesso.TipoFornecedor_iph == EnumTipoFornecedor.FornecedorCodigo && paramsProcesso.CodForn_iph != null && paramsProcesso.CodForn_iph != 0)
+            if ((EnumTipoFornecedor)paramsProcesso.TipoFornecedor_iph == EnumTipoFornecedor.FORNECEDOR_PREFIXADO && paramsProcesso.CodForn_iph != null && paramsProcesso.CodForn_iph != 0)
                     codFornecProc = paramsProcesso.CodForn_iph.Value;
-            else if((EnumTipoFornecedor)paramsProcesso.TipoFornecedor_iph == EnumTipoFornecedor.FornecedorDoHcm)
+            else if((EnumTipoFornecedor)paramsProcesso.TipoFornecedor_iph == EnumTipoFornecedor.FORNECEDOR_HCM)
             {
                 // The supplier code comes straight from the pendency.
                 codFornecProc = x.CodFor_pfh;
             }
-            else if ((EnumTipoFornecedor)paramsProcesso.TipoFornecedor_iph == EnumTipoFornecedor.PessoaDoHCM)
+            else if ((EnumTipoFornecedor)paramsProcesso.TipoFornecedor_iph == EnumTipoFornecedor.EMPREGADO_TERCEIRO_DEPENDENTE)
             {
                 // Same dependent rule as in the supplier validation: a non-zero dependent code
                 // uses the dependent mapping.

@@ -30,8 +30,10 @@ using System.Text;
 using Talledex.UAU.Injector.Clientes;
 using Talledex.UAU.Helpers.Sistema.Reports;
 
+#if false // UAUInfra is a class here, so these imports name nothing; nothing of theirs is used
 using Talledex.UAU.Helpers.Sistema.UAUInfra.Exceptions.User;
 using Talledex.UAU.Helpers.Sistema.UAUInfra.Validation;
+#endif
 
 namespace Talledex.UAU.TeldeLin.HCM
 {
@@ -331,7 +333,7 @@ namespace Talledex.UAU.TeldeLin.HCM
                     using (var uow = UauUnitOfWorkEx.SqlNewUnitOfWork())
                     {
                         tipoPagTransf = uow.NewService<IPendenciaFinanceiraHCMPagamentoService>()
-                                .VerificarSeFormaTemTipoPag(forma, bancoVal).Any(x => x.tipopag == tipoInt);
+                                .VerificarSeFormaTemTipoPag(forma, bancoVal).Any(x => x.codTipo == tipoInt);
                     }
 
                     tipoInt = !tipoPagTransf ? 0 : tipoInt;

@@ -20,12 +20,12 @@ Public Class GerModulosSvc
 
         Dim tempo = TimeSpan.FromMilliseconds(300000) ' esta em 5min para n cair a cada ativação
 
-        'Navtive Pipe é para permitir que a notificação dos callbacks chegue ao cliente pois utiliza outra thread para essepropósito
+        'net.tcp (sob o Mono o pipe nomeado não abre sessão duplex) é para permitir que a notificação dos callbacks chegue ao cliente pois utiliza outra thread para essepropósito
 
-        Dim netNamedPipeBindingRegUauComp As New System.ServiceModel.NetNamedPipeBinding
+        Dim netNamedPipeBindingRegUauComp As New System.ServiceModel.NetTcpBinding(SecurityMode.None)
         netNamedPipeBindingRegUauComp.ReceiveTimeout = New TimeSpan(0, 10, 0) 'espera 10min qpara o timeout
         netNamedPipeBindingRegUauComp.SendTimeout = New TimeSpan(0, 10, 0) 'espera 10min qpara o timeout
-        Dim hostRegUAUComp As New ServiceHost(GetType(RegUAUComp), New System.Uri("net.pipe://localhost/GerModulosSvc/"))
+        Dim hostRegUAUComp As New ServiceHost(GetType(RegUAUComp), New System.Uri("net.tcp://localhost:8731/GerModulosSvc/"))
         hostRegUAUComp.AddServiceEndpoint(GetType(IRegUAUComp), netNamedPipeBindingRegUauComp, "RegUAUComp")
         Dim smb As ServiceModel.Description.ServiceDebugBehavior = hostRegUAUComp.Description.Behaviors.Find(Of ServiceModel.Description.ServiceDebugBehavior)()
         If smb Is Nothing Then
@@ -37,8 +37,8 @@ Public Class GerModulosSvc
         End If
         hostRegUAUComp.Open(tempo)
 
-        Dim netNamedPipeBindingInfoUau As New System.ServiceModel.NetNamedPipeBinding
-        Dim AtualziarInfoUau As New ServiceHost(GetType(AtualizarInfoUau), New System.Uri("net.pipe://localhost/GerModulosSvc/"))
+        Dim netNamedPipeBindingInfoUau As New System.ServiceModel.NetTcpBinding(SecurityMode.None)
+        Dim AtualziarInfoUau As New ServiceHost(GetType(AtualizarInfoUau), New System.Uri("net.tcp://localhost:8732/GerModulosSvc/"))
         AtualziarInfoUau.AddServiceEndpoint(GetType(IAtualizarInfoUau), netNamedPipeBindingInfoUau, "AtualizarInfoUau")
         Dim smbUau As ServiceModel.Description.ServiceDebugBehavior = AtualziarInfoUau.Description.Behaviors.Find(Of ServiceModel.Description.ServiceDebugBehavior)()
         If smbUau Is Nothing Then
@@ -50,8 +50,8 @@ Public Class GerModulosSvc
         End If
         AtualziarInfoUau.Open(tempo)
 
-        Dim netNamedPipeBindRegUAUcomp As New System.ServiceModel.NetNamedPipeBinding
-        Dim hostAtualizarUauWeb As New ServiceHost(GetType(AtualizarUauWeb), New System.Uri("net.pipe://localhost/GerModulosSvc/"))
+        Dim netNamedPipeBindRegUAUcomp As New System.ServiceModel.NetTcpBinding(SecurityMode.None)
+        Dim hostAtualizarUauWeb As New ServiceHost(GetType(AtualizarUauWeb), New System.Uri("net.tcp://localhost:8733/GerModulosSvc/"))
         hostAtualizarUauWeb.AddServiceEndpoint(GetType(IAtualizarUauWeb), netNamedPipeBindRegUAUcomp, "AtualizarUauWeb")
         Dim smbRegUau As ServiceModel.Description.ServiceDebugBehavior = hostAtualizarUauWeb.Description.Behaviors.Find(Of ServiceModel.Description.ServiceDebugBehavior)()
         If smbRegUau Is Nothing Then
@@ -65,7 +65,7 @@ Public Class GerModulosSvc
 
 
         'Expoe o Interface que consulta os componentes do uau depois da instalação
-        Dim hostExecutaSetupUAU As New ServiceHost(GetType(ExecutaSetupUAU), New System.Uri("net.pipe://localhost/GerModulosSvc/"))
+        Dim hostExecutaSetupUAU As New ServiceHost(GetType(ExecutaSetupUAU), New System.Uri("net.tcp://localhost:8734/GerModulosSvc/"))
         hostExecutaSetupUAU.AddServiceEndpoint(GetType(IExecutaSetupUAU), netNamedPipeBindingRegUauComp, "ExecutaSetupUAU")
         Dim smbExecutaSetupUAU As ServiceModel.Description.ServiceDebugBehavior = hostExecutaSetupUAU.Description.Behaviors.Find(Of ServiceModel.Description.ServiceDebugBehavior)()
         If smbExecutaSetupUAU Is Nothing Then
@@ -78,7 +78,7 @@ Public Class GerModulosSvc
         hostExecutaSetupUAU.Open(tempo)
 
         'Interface para manipulação da inicialização dos serviços windows
-        Dim GerServiconWind As New ServiceHost(GetType(GerenciarServicosWindows), New System.Uri("net.pipe://localhost/GerModulosSvc/"))
+        Dim GerServiconWind As New ServiceHost(GetType(GerenciarServicosWindows), New System.Uri("net.tcp://localhost:8735/GerModulosSvc/"))
         GerServiconWind.AddServiceEndpoint(GetType(IGerenciarServicosWindows), netNamedPipeBindingRegUauComp, "GerServicoWindows")
         Dim smbGerServiconWind As ServiceModel.Description.ServiceDebugBehavior = GerServiconWind.Description.Behaviors.Find(Of ServiceModel.Description.ServiceDebugBehavior)()
         If smbGerServiconWind Is Nothing Then

@@ -40,7 +40,7 @@ namespace Talledex.UAU.Dal.Dto.Models
             return HashCode.Start
                 .Hash(codigo_cger)
                 .Hash(Desc_cger)
-                .Value;
+                .GetHashCode();
         }
 
         /// <summary>

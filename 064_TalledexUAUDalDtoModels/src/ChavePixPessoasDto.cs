@@ -40,7 +40,7 @@ namespace Talledex.UAU.Dal.Dto.Models
                 .Hash(chavePixPadrao)
                 .Hash(cpfCnpj)
                 .Hash(tipoChavePix)
-                .Value;
+                .GetHashCode();
         }
     }
 }

@@ -14,5 +14,11 @@ namespace Talledex.UAU.Dal.Dto.Models
         {
             return base.GetType();
         }
+
+        public int Empresa_banco { get; set; }
+        public int Numero_banco { get; set; }
+        public string Conta_banco { get; set; }
+        public string Desc_emp { get; set; }
+        public string Nome_banco { get; set; }
     }
 }

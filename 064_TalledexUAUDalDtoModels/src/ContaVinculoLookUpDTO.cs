@@ -14,5 +14,7 @@ namespace Talledex.UAU.Dal.Dto.Models
         {
             return base.GetType();
         }
+
+        public string NovaConta { get; set; }
     }
 }

@@ -322,7 +322,7 @@ namespace Talledex.UAU.Dal.Dto.Models
                 .Hash(NumMdrPreferencial_prc)
                 .Hash(VcpfStatus)
 
-                .Value;
+                .GetHashCode();
         }
 
         /// <summary>

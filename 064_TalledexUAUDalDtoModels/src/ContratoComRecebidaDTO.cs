@@ -62,7 +62,7 @@ namespace Talledex.UAU.Dal.Dto.Models
                 .Hash(Empresa)
                 .Hash(Obra)
                 .Hash(Venda)
-                .Value;
+                .GetHashCode();
         }
 
         /// <summary>

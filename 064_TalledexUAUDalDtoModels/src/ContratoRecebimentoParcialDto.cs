@@ -15,5 +15,12 @@ namespace Talledex.UAU.Dal.Dto.Models
         {
             return base.GetType();
         }
+
+        public string ReferenciaExternaProjeto { get; set; }
+        public string ReferenciaExternaContrato { get; set; }
+        public int Empresa { get; set; }
+        public string Obra { get; set; }
+        public int Venda { get; set; }
+        public int Mapa { get; set; }
     }
 }

@@ -48,7 +48,7 @@ namespace Talledex.UAU.Dal.Dto.Models
                 .Hash(Unidade)
                 .Hash(ValorVendaM2)
                 .Hash(Empresa)
-                .Value;
+                .GetHashCode();
         }
 
         /// <summary>

@@ -49,7 +49,7 @@ namespace Talledex.UAU.Dal.Dto.Models
                 .Hash(DataCad)
                 .Hash(UsrCad)
                 .Hash(Fechamento)
-                .Value;
+                .GetHashCode();
         }
     }
 }

@@ -46,7 +46,7 @@ namespace Talledex.UAU.Dal.Dto.Models
                 .Hash(Empresa_dproc)
                 .Hash(Obra_dproc)
                 .Hash(NumProc_dproc)
-                .Value;
+                .GetHashCode();
         }
 
         /// <summary>

@@ -14,5 +14,12 @@ namespace Talledex.UAU.Dal.Dto.Models
         {
             return base.GetType();
         }
+
+        public int codigo_emp { get; set; }
+        public string obra_emp { get; set; }
+        public string descr_obr { get; set; }
+        public string desc_emp { get; set; }
+        public string cgc_emp { get; set; }
+        public string tipo_erh { get; set; }
     }
 }

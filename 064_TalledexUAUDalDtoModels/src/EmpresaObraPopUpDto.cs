@@ -14,5 +14,15 @@ namespace Talledex.UAU.Dal.Dto.Models
         {
             return base.GetType();
         }
+
+        public string Codigo_str { get; set; }
+        public int Codigo_int { get; set; }
+        public int Empresa { get; set; }
+        public string DescEmpresa { get; set; }
+        public string Descricao { get; set; }
+        public int Produto { get; set; }
+        public int Contrato { get; set; }
+        public string ItemIns { get; set; }
+        public string Servico { get; set; }
     }
 }

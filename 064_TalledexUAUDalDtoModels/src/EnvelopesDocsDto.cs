@@ -16,5 +16,15 @@ namespace Talledex.UAU.Dal.Dto.Models
     {
       return this;
     }
+
+    public string DocumentoBase64_envd { get; set; }
+    public string DocumentoFullName_envd { get; set; }
+    [Key]
+    public int Num_envd { get; set; }
+    public int NumEnv_envd { get; set; }
+    public string Nome_envd { get; set; }
+    public string Extensao_envd { get; set; }
+    public byte Ordem_envd { get; set; }
+    public string ParametroExterno_envd { get; set; }
   }
 }

@@ -15,5 +15,12 @@ namespace Talledex.UAU.Dal.Dto.Models
         {
             return base.GetType();
         }
+
+        public string TipoOperacao { get; set; }
+        public string IdContato { get; set; }
+        public string CpfCnpj { get; set; }
+        public string TipoContato { get; set; }
+        public string Contato { get; set; }
+        public int CodPes { get; set; }
     }
 }

@@ -13,5 +13,12 @@ namespace Talledex.UAU.Dal.Dto.Models
   /// </summary>
   public class MutuarioVinculoContratoDto : IRegistroRecebiveisMutuarioVinculoContratoDto
   {
+    public string ReferenciaExternaProjeto { get; set; }
+    public string ReferenciaExternaContrato { get; set; }
+    public string CpfCnpj { get; set; }
+    public string ResponsavelFinanceiro { get; set; }
+    public decimal PercentualAtribuidoCliente { get; set; }
+    public string IdSpe { get; set; }
+    public int CodPes { get; set; }
   }
 }

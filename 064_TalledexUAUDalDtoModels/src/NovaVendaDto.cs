@@ -14,5 +14,12 @@ namespace Talledex.UAU.Dal.Dto.Models
         {
             return base.GetType();
         }
+
+        public Int32 Empresa { get; set; }
+        public String Obra { get; set; }
+        public Int32 Produto { get; set; }
+        public Int32 Venda { get; set; }
+        public Int32 Personalizacao { get; set; }
+        public Int32 NumMapa { get; set; }
     }
 }

@@ -8,6 +8,9 @@ namespace Talledex.UAU.Dal.Dto.Models
   /// </summary>
   public class PessoaDto :IPessoaDto
   {
-
+    public int cod_pes { get; set; }
+    public string nome_pes { get; set; }
+    public int tipo_pes { get; set; }
+    public string cpf_pes { get; set; }
   }
 }

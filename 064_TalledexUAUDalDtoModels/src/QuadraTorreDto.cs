@@ -1,6 +1,7 @@
 using Dapper;
 using Talledex.UAU.Dal.Interfaces;
 using Talledex.UAU.Dal.Interfaces.Dto;
+using System;
 using Talledex.UAU.Dal.Dapper.Attributes;
 
 namespace Talledex.UAU.Dal.Dto.Models
@@ -12,5 +13,21 @@ namespace Talledex.UAU.Dal.Dto.Models
   [TableAttribute("RegistroRecebiveisQuadraTorre")]
   public class QuadraTorreDto : IQuadraTorreDto
   {
+    public int CodUso { get; set; }
+    public string Identificador { get; set; }
+    public DateTime DtHabitesePrevista { get; set; }
+    public DateTime DtHabitesePrevistaPrazo { get; set; }
+    public DateTime? DtHabiteseReal { get; set; }
+    public DateTime? DtLancamento { get; set; }
+    public decimal PercentEvolucaoObra { get; set; }
+    public string DomicilioBancario { get; set; }
+    public DateTime DtEvolucaoObra { get; set; }
+    public string EvolucaoObraDetalhada { get; set; }
+    public string NumUnidade { get; set; }
+    public string NumPavimento { get; set; }
+    public string IdSpe { get; set; }
+    public string ReferenciaExterna { get; set; }
+    public long IdEmpreendimento { get; set; }
+    public string TipoOperacao { get; set; }
   }
 }

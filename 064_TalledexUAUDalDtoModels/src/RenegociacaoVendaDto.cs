@@ -11,5 +11,10 @@ namespace Talledex.UAU.Dal.Dto.Models
   /// </summary>
   public class RenegociacaoVendaDto : IRenegociacaoVendaDto
   {
+    public int Empresa { get; set; }
+    public string Obra { get; set; }
+    public int VendaHist { get; set; }
+    public int Venda { get; set; }
+    public int NumMapa { get; set; }
   }
 }

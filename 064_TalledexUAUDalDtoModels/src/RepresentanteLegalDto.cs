@@ -11,6 +11,8 @@ namespace Talledex.UAU.Dal.Dto.Models
   /// </summary>
   public class RepresentanteLegalDto : IRepresentanteLegalDto
   {
+    public int? cod_pes { get; set; }
+    public string nome_pes { get; set; }
   }
 
 }

@@ -14,5 +14,14 @@ namespace Talledex.UAU.Dal.Dto.Models
   /// </summary>
   public class VendaCarteiraPopUpDto : IVendaCarteiraPopUpDto
   {
+    public string Codigo_str { get; set; }
+    public int Codigo_int { get; set; }
+    public int Empresa { get; set; }
+    public string DescEmpresa { get; set; }
+    public string Descricao { get; set; }
+    public int Produto { get; set; }
+    public int Contrato { get; set; }
+    public string ItemIns { get; set; }
+    public string Servico { get; set; }
   }
 }

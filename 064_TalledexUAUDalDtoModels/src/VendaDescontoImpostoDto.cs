@@ -14,5 +14,6 @@ namespace Talledex.UAU.Dal.Dto.Models
   /// </summary>
   public class VendaDescontoImpostoDto : IVendaDescontoImpostoDto
   {
+    public string HistLanc_vdi { get; set; }
   }
 }

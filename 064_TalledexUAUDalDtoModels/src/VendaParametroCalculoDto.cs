@@ -14,6 +14,8 @@ namespace Talledex.UAU.Dal.Dto.Models
   /// </summary>
   public class VendaParametroCalculoDto : IVendaParametroCalculoDto
   {
-   
+    public int Empresa { get; set; }
+    public string obra { get; set; }
+    public int numeroVenda { get; set; }
   }
 }

@@ -14,5 +14,10 @@ namespace Talledex.UAU.Dal.Dto.Models
   /// </summary>
   public class VendaParametroParcelaAlteradaDto : IVendaParametroParcelaAlteradaDto
   {
+    public int Empresa { get; set; }
+    public string Obra { get; set; }
+    public int NumeroVenda { get; set; }
+    public int NumeroMapa { get; set; }
+    public string RefExtEmpreendimento { get; set; }
   }
 }

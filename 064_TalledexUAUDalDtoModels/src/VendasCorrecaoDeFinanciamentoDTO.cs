@@ -1,5 +1,6 @@
 using static Talledex.UAU.Helpers.Enums;
 using Talledex.UAU.Dal.Interfaces.Dto;
+using System;
 using Talledex.UAU.Dal.Dapper.Attributes;
 using Talledex.UAU.Dal.Interfaces;
 
@@ -11,5 +12,17 @@ namespace Talledex.UAU.Dal.Dto.Models
   /// </summary>
   public class VendasCorrecaoDeFinanciamentoDTO : IVendasCorrecaoDeFinanciamentoDTO
   {
+    public short empresa { get; set; }
+    public string descEmpresa { get; set; }
+    public string obra { get; set; }
+    public string descObra { get; set; }
+    public int numvenda { get; set; }
+    public int cliente { get; set; }
+    public string descCliente { get; set; }
+    public DateTime dataVenda { get; set; }
+    public string atualizado { get; set; }
+    public DateTime? dataAssinatura { get; set; }
+    public decimal valorFinanciado { get; set; }
+    public decimal valorPreFinanciado { get; set; }
   }
 }

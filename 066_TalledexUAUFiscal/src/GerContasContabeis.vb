@@ -2,7 +2,7 @@ Imports Talledex.UAU.Comp
 Imports Talledex.UAU.Comp.Utilitarios.Excel
 Imports UAUADODB
 Imports Talledex.UAU.Repositorio
-Imports UAUADODB.Recordset
+Imports UAUADODB.RecordsetClass
 Imports Talledex.UAU.DAL.TransactionMgr
 Imports System.Text
 Imports Talledex.UAU.DAL

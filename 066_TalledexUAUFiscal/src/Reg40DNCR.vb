@@ -115,7 +115,7 @@ Public Class Reg40DNCR
         DiscriminacaoSev = New LayoutRegistro(38, "DiscriminacaoSev", "Endereço do resadTipo do endereço do prestador", False, 300, 0, 815, 1115, LayoutRegistro.TipoCampo.Alfanumerico)
     End Sub
 
-    Public Function BuscaTipoReg() As String Implements IRegistroBase.BuscaTipoReg
+    Public Function BuscaTipoReg() As String
         Return TipoReg
     End Function
 

@@ -10,7 +10,7 @@ Imports Talledex.UAU.Comp
 Public Class RegIdent
     Implements IRegistroBase
 
-    Public Property TipoReg As String = "ident"
+    Public Property TipoReg As String = "ident" Implements IRegistroBase.TipoReg
     ''' <summary>
     ''' This property has no initialiser, so it stays 0 until a caller sets it.
     ''' </summary>

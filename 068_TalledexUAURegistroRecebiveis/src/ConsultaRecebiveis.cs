@@ -3,7 +3,7 @@ using Talledex.UAU.Dal.Contracts.Services;
 using Talledex.UAU.Dal.Interfaces.Dto;
 using Talledex.UAU.Dal.Interfaces.Entity;
 using Talledex.UAU.Helpers.UAUEvent.Entities;
-using Talledex.UAU.Helpers.Sistema.UAUInfra;
+using static Talledex.UAU.Helpers.Sistema.UAUInfra;
 using System;
 using Talledex.UAU.Helpers.Sistema;
 using Talledex.UAU.Injector.Clientes;

@@ -16,6 +16,28 @@ namespace Talledex.UAU.RegistroRecebiveis
         {
         }
 
+        /// <summary>
+        /// Sends the registry the events still waiting: new sales, renegotiations, changed
+        /// developments, blocks and units, cancellations, received and partly received instalments,
+        /// changed instalment settings, changed contracts and borrowers. Each transmission logs its
+        /// own outcome.
+        /// </summary>
+        public void TransmitirEventos()
+        {
+            IRegistroRecebiveis registro = new RegistroRecebiveis();
+            registro.TransmitirNovasVendas();
+            registro.TransmitirVendasRenegociacao();
+            registro.TransmitirEmpreendimentoAtualizado();
+            registro.TransmitirQuadraTorreAtualizado();
+            registro.TransmitirUnidadeAtualizado();
+            registro.TransmitirVendaDistrato();
+            registro.TransmitirParcelasRecebidas();
+            registro.TransmitirParcelasRecebidasParcialmente();
+            registro.TransmitirAlteracaoParametrosParcela();
+            registro.TransmitirContratoVendaAtualizado();
+            registro.TransmitirMutuarioAtualizado();
+        }
+
         public IEnumerable<IRegistroRecebiveisLog> BuscarEventos(string empreendimentos, string categoriasEvento, string tiposEvento, DateTime dataInicial, DateTime dataFinal, bool falhaTransmissao, bool transmitido)
         {
             using (var unitOfWork = UauUnitOfWorkEx.SqlNewUnitOfWork())

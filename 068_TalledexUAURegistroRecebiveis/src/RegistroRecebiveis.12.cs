@@ -11,7 +11,7 @@ namespace Talledex.UAU.RegistroRecebiveis
     using Talledex.UAU.Api.Client.Core.Servicos.RestSharp;
     using Talledex.UAU.Helpers.Dados;
     using Talledex.UAU.Helpers.Execucao;
-    using Talledex.UAU.Helpers.Sistema.UAUInfra;
+    using static Talledex.UAU.Helpers.Sistema.UAUInfra;
     using Talledex.UAU.Injector;
     using Talledex.UAU.RegistroRecebiveis.Enumeradores;
     using Talledex.UAU.RegistroRecebiveis.Extensoes;
@@ -454,15 +454,15 @@ namespace Talledex.UAU.RegistroRecebiveis
                 dadosEnvio.ContratoVendaDto = this.ConverterContrato(contratos, "I");
 
 
-                // cetRotativo is fixed at 0 and the type is Inativacao, because deleting a sale
+                // vendaHist is fixed at 0 and the type is Inativacao, because deleting a sale
                 // deactivates its contract in the registry.
                 var retornoTransmitirContrato = this.TransmitirContratoCerc(
-                dadosEnvio: dadosEnvio,
-                numMapa: numMapa,
-                usuario: ContextoSeguranca.UsuarioUAU,
+                dto: dadosEnvio,
+                mapProjeto: numMapa,
+                usuarioLogado: ContextoSeguranca.UsuarioUAU,
                 empresa: empresa,
-                idPadraoCobranca: dadosDomicilioBancario.IdPadraoCobranca,
-                cetRotativo: 0,
+                numPcb: dadosDomicilioBancario.IdPadraoCobranca,
+                vendaHist: 0,
                 tipoRegistro: TipoRegistroRecebiveis.Inativacao);
 
                 // Only a NotFound status marks the run as failed. Other statuses count as

@@ -10,7 +10,7 @@ using Talledex.UAU.RegistroRecebiveis.Interfaces;
 using Talledex.UAU.RegistroRecebiveis.Modelos;
 using Talledex.UAU.RegistroRecebiveis.Modelos.DtoCerc;
 using Talledex.UAU.Helpers.Execucao;
-using Talledex.UAU.Helpers.Sistema.UAUInfra;
+using static Talledex.UAU.Helpers.Sistema.UAUInfra;
 using System.Threading.Tasks;
 using Newtonsoft.Json.Linq;
 using Talledex.UAU.RegistroRecebiveis.Interfaces.InterfaceCerc;

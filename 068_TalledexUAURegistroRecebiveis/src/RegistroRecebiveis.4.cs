@@ -345,7 +345,7 @@ namespace Talledex.UAU.RegistroRecebiveis
         /// <param name="parametrosVendas">
         ///     Parâmetros das vendas
         /// </param>
-        public string CalcularDadosCerc(string parametrosVendas, out string[] mensagens, bool valorPresente)
+        public string CalcularDadosCerc(string parametrosVendas, out string[] mensagens, bool valorPresente = false)
         {
             try
             {

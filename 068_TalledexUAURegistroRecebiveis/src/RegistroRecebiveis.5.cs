@@ -7,10 +7,11 @@ namespace Talledex.UAU.RegistroRecebiveis
     using Talledex.UAU.Api.Client.Core.Servicos.RestSharp;
     using Talledex.UAU.Dal.Interfaces.Entity;
     using Talledex.UAU.Helpers.Execucao;
-    using Talledex.UAU.Helpers.Sistema.UAUInfra;
+    using static Talledex.UAU.Helpers.Sistema.UAUInfra;
     using Talledex.UAU.Injector.Clientes;
     using Talledex.UAU.RegistroRecebiveis.Interfaces;
     using Talledex.UAU.RegistroRecebiveis.Modelos;
+    using InterfaceCerc = Talledex.UAU.RegistroRecebiveis.Interfaces.InterfaceCerc;
 
     /// <summary>
     /// Classe RegistroRecebiveis

@@ -8,7 +8,7 @@ using Talledex.UAU.Api.Client.Core.Servicos.RestSharp;
 using Talledex.UAU.Dal.Contracts;
 using Talledex.UAU.Dal.Interfaces.Entity;
 using Talledex.UAU.Helpers.Execucao;
-using Talledex.UAU.Helpers.Sistema.UAUInfra;
+using static Talledex.UAU.Helpers.Sistema.UAUInfra;
 using Talledex.UAU.Helpers.Utilitarios;
 using Talledex.UAU.Injector.Clientes;
 using Talledex.UAU.RegistroRecebiveis.Enumeradores;
@@ -36,7 +36,7 @@ namespace Talledex.UAU.RegistroRecebiveis
                 // returns false with its message and nothing is sent or logged.
                 ValidarUsuario(mapProjeto);
 
-                var response = ConsumirRota<Modelos.EnvioEmpreendimentoDto>(dto.EmpreendimentoDto);
+                var response = ConsumirRota<EnvioEmpreendimentoDto>(dto.EmpreendimentoDto);
                 // Only the first response item is read. An empty response list throws here, which
                 // the catch turns into a false result.
                 var codigoHttp = response.response[0].retorno.codigoHttp;
@@ -466,7 +466,7 @@ namespace Talledex.UAU.RegistroRecebiveis
             // errors are only collected.
             if (divergencia.ContainsKey(TipoDadosEmpreendimentoDominio.DomicilioBancario))
             {
-                var response = ConsumirRota<Modelos.EnvioDomicilioBancarioDto>(dto.DomicilioBancarioDto);
+                var response = ConsumirRota<EnvioDomicilioBancarioDto>(dto.DomicilioBancarioDto);
                 var codigoHttp = response.response[0].retorno.codigoHttp;
                 if (codigoHttp == (int)HttpStatusCode.Created || codigoHttp == (int)HttpStatusCode.OK)
                 {
@@ -483,7 +483,7 @@ namespace Talledex.UAU.RegistroRecebiveis
 
             if (divergencia.ContainsKey(TipoDadosEmpreendimentoDominio.DadosGerais))
             {
-                var response = ConsumirRota<Modelos.EnvioEmpreendimentoDto>(dto.EmpreendimentoDto);
+                var response = ConsumirRota<EnvioEmpreendimentoDto>(dto.EmpreendimentoDto);
                 var codigoHttp = response.response[0].retorno.codigoHttp;
                 if (codigoHttp == (int)HttpStatusCode.Created || codigoHttp == (int)HttpStatusCode.OK)
                 {
@@ -655,7 +655,7 @@ namespace Talledex.UAU.RegistroRecebiveis
                         // tower be sent.
                         if (refExternaQuadraTorre != null)
                         {
-                            var response = ConsumirRota<Modelos.EnvioQuadraTorreDto>(quadraTorre);
+                            var response = ConsumirRota<EnvioQuadraTorreDto>(quadraTorre);
                             var codigoHttp = response.response[0].retorno.codigoHttp;
 
                             if (codigoHttp == (int)HttpStatusCode.Created || codigoHttp == (int)HttpStatusCode.OK)

@@ -4,7 +4,7 @@ using Talledex.UAU.Dal.Interfaces.Entity;
 using Talledex.UAU.RegistroRecebiveis.Enumeradores;
 using Talledex.UAU.RegistroRecebiveis.Validacoes;
 using Talledex.UAU.Helpers.Execucao;
-using Talledex.UAU.Helpers.Sistema.UAUInfra;
+using static Talledex.UAU.Helpers.Sistema.UAUInfra;
 using System.Collections.Generic;
 using Talledex.UAU.Dal.Interfaces.Dto;
 using Newtonsoft.Json;
@@ -82,7 +82,7 @@ namespace Talledex.UAU.RegistroRecebiveis
                     // start and the second, with isMaxDate, its end. The month array they return
                     // is not used here.
                     var mesInicialCerc = CalcularDadosCerc(refenciaExternaContrato, out mes);
-                    var mesFinalCerc = CalcularDadosCerc(refenciaExternaContrato, out mes, isMaxDate: true);
+                    var mesFinalCerc = CalcularDadosCerc(refenciaExternaContrato, out mes, valorPresente: true);
 
                     var parcelas = service.ConsultarParcelasReceberRenegociacao(empresa, obra, venda, mesInicialCerc, mesFinalCerc);
 
@@ -98,7 +98,7 @@ namespace Talledex.UAU.RegistroRecebiveis
                     var retorno = TransmitirContratoCerc(envioParcelaDto, numMapa, ContextoSeguranca.UsuarioUAU, empresa, domicilioObj.IdPadraoCobranca, vendaHist, TipoRegistroRecebiveis.Renegociacao);
                     // Only a BadRequest result marks the batch as failed. Once false, the flag
                     // stays false for the rest of the loop. Other statuses leave it unchanged.
-                    if (retorno.Status == ResultStatus.BadRequest && sucesso)
+                    if (retorno.Status == StatusReturn.BadRequest && sucesso)
                     {
                         sucesso = false;
                     }

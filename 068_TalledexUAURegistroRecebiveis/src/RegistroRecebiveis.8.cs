@@ -62,7 +62,7 @@ namespace Talledex.UAU.RegistroRecebiveis
 
                 var retornoGet = ConsumirRotaGetParcela(referenciaExternaProjeto);
 
-                retorno.Status = StatusReturn.Success;
+                retorno.Status = StatusReturn.Sucesso;
                 retorno.AddResultValid(retornoGet);
                 // stlPendencias is never filled, so the message added here is always empty.
                 retorno.AddMessage(stlPendencias.ToString());

@@ -4,7 +4,7 @@ using System.Linq;
 using Talledex.UAU.Api.Client.Core.Servicos.RestSharp;
 using Talledex.UAU.Dal.Contracts;
 using Talledex.UAU.Helpers.Execucao;
-using Talledex.UAU.Helpers.Sistema.UAUInfra;
+using static Talledex.UAU.Helpers.Sistema.UAUInfra;
 using Talledex.UAU.RegistroRecebiveis.Modelos;
 using Talledex.UAU.RegistroRecebiveis.Modelos.DtoCerc;
 using System.Text;
@@ -252,7 +252,7 @@ namespace Talledex.UAU.RegistroRecebiveis
                         // Developments are sent one request at a time, and a single error turns
                         // the overall result false without stopping the remaining sends.
                         var resultadoPorRequest = AtualizarEmpreendimentoCerc(envioEmpreendimentoCompleto, ContextoSeguranca.UsuarioUAU, idsMapa[contador]);
-                        if (resultadoPorRequest.Status == Helpers.Execucao.ResultStatus.ERROR && resultadoGeral == true)
+                        if (resultadoPorRequest.Status == Helpers.Execucao.StatusReturn.Error && resultadoGeral == true)
                             resultadoGeral = false;
 
                         contador++;
@@ -409,7 +409,7 @@ namespace Talledex.UAU.RegistroRecebiveis
                     // and only the first development's map id is passed along with it.
                     var resultadoQuadraTorreAtualizado = AtualizarQuadrasTorresCerc(envioEmpreendimentoCompletoAtualizaQuadraTorre, ContextoSeguranca.UsuarioUAU, idsMapa[0]);
 
-                    if (resultadoQuadraTorreAtualizado.Status == ResultStatus.ERROR && resultadoGeral == true)
+                    if (resultadoQuadraTorreAtualizado.Status == StatusReturn.Error && resultadoGeral == true)
                         resultadoGeral = false;
 
                     mensagensServico += resultadoQuadraTorreAtualizado.GetMessages("\n");
@@ -556,7 +556,7 @@ namespace Talledex.UAU.RegistroRecebiveis
                     // first map id only.
                     var resultadoUnidadeAtualizado = AtualizarUnidadesCerc(envioEmpreendimentoCompletoAtualizaUnidades, ContextoSeguranca.UsuarioUAU, idsMapa[0]);
 
-                    if (resultadoUnidadeAtualizado.Status == ResultStatus.ERROR && resultadoGeral == true)
+                    if (resultadoUnidadeAtualizado.Status == StatusReturn.Error && resultadoGeral == true)
                         resultadoGeral = false;
 
                     mensagensServico += resultadoUnidadeAtualizado.GetMessages("\n");

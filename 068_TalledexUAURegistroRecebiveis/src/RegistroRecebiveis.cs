@@ -124,6 +124,12 @@ namespace Talledex.UAU.RegistroRecebiveis
             return TratarRetorno(conteudo, _dto);
         }
 
+        /// <summary>The write route of a request whose type gives the type of the answer.</summary>
+        public ResponseCerc<T> ConsumirRota<T>(T dto) where T : IRequisicaoCerc
+        {
+            return ConsumirRota<T>((IRequisicaoCerc)dto);
+        }
+
         #endregion Rota Write
 
         public string ObterJsonEnvio(IRequisicaoCerc dto)
@@ -155,6 +161,12 @@ namespace Talledex.UAU.RegistroRecebiveis
             var conteudo = response.Resposta;
 
             return TratarRetorno(conteudo, _dto);
+        }
+
+        /// <summary>The write route of a list whose type gives the type of the answer.</summary>
+        public ResponseCerc<T> ConsumirRotaLista<T>(T dto) where T : IEnumerable<IRequisicaoCerc>
+        {
+            return ConsumirRotaLista<T>((IEnumerable<IRequisicaoCerc>)dto);
         }
 
         #region Rotas Get

@@ -12,7 +12,7 @@ namespace Talledex.UAU.Dal.Entity.Models
     /// </summary>
     [Table("CustasTipo")]
     [DataContract]
-    public class CustasTipo : ICustasTipo
+    public partial class CustasTipo : ICustasTipo
     {
         Type IDataBase.GetType()
         {

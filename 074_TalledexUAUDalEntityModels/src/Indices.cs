@@ -7,7 +7,7 @@ namespace Talledex.UAU.Dal.Entity.Models
     /// <summary>
     /// Has no Table attribute, unlike its sibling entities.
     /// </summary>
-    public class Indices : IIndices
+    public partial class Indices : IIndices
     {
         Type IDataBase.GetType()
         {

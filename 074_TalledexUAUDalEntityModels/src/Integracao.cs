@@ -60,7 +60,7 @@ namespace Talledex.UAU.Dal.Entity.Models
             hashCode = hashCode.Hash(this.DataAlt_int);
             hashCode = hashCode.Hash(this.Ativo_int);
 
-            return hashCode.Value;
+            return hashCode.GetHashCode();
         }
 
         public override bool Equals(object obj)

@@ -64,7 +64,7 @@ namespace Talledex.UAU.Dal.Entity.Models
             hashCode = hashCode.Hash(this.DataCad_ieb);
             hashCode = hashCode.Hash(this.DataAtualizacao_ieb);
 
-            return hashCode.Value;
+            return hashCode.GetHashCode();
         }
     }
 }

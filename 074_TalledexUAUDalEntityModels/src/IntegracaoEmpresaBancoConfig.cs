@@ -53,7 +53,7 @@ namespace Talledex.UAU.Dal.Entity.Models
             hashCode = hashCode.Hash(this.Configuracao_iebc);
             hashCode = hashCode.Hash(this.Valor_iebc);
 
-            return hashCode.Value;
+            return hashCode.GetHashCode();
         }
     }
 }

@@ -112,7 +112,7 @@ namespace Talledex.UAU.Dal.Entity.Models
             hashCode = hashCode.Hash(this.Obs_pen);
             hashCode = hashCode.Hash(this.DataAtivacao_pen);
 
-            return hashCode.Value;
+            return hashCode.GetHashCode();
         }
     }
 }

@@ -60,7 +60,7 @@ namespace Talledex.UAU.Dal.Entity.Models
             hashCode = hashCode.Hash(this.Identificador_Quest);
             hashCode = hashCode.Hash(this.DataAplica_Quest);
 
-            return hashCode.Value;
+            return hashCode.GetHashCode();
         }
     }
 }

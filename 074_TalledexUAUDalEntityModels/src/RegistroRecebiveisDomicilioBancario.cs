@@ -70,7 +70,7 @@ namespace Talledex.UAU.Dal.Entity.Models
             .Hash(PayloadResponse_rrdb)
             .Hash(TipoOperacao_rrdb)
             .Hash(PayloadBodyCompleto_rrdb)
-            .Value;
+            .GetHashCode();
 
         #endregion
 

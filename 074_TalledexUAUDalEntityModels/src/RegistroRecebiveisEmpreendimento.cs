@@ -70,7 +70,7 @@ namespace Talledex.UAU.Dal.Entity.Models
           .Hash(PayloadResponse_rre)
           .Hash(TipoOperacao_rre)
           .Hash(PayloadBodyCompleto_rre)
-          .Value;
+          .GetHashCode();
 
         #endregion
 

@@ -65,7 +65,7 @@ namespace Talledex.UAU.Dal.Entity.Models
             hashCode = hashCode.Hash(this.Ativo_rin);
             hashCode = hashCode.Hash(this.TipoRegra_rin);
 
-            return hashCode.Value; 
+            return hashCode.GetHashCode(); 
         }
 
         public override bool Equals(object obj)

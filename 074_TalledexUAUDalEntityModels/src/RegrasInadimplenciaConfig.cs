@@ -56,7 +56,7 @@ namespace Talledex.UAU.Dal.Entity.Models
             hashCode = hashCode.Hash(this.UsrAlt_ric);
             hashCode = hashCode.Hash(this.DtAlt_ric);
 
-            return hashCode.Value; 
+            return hashCode.GetHashCode(); 
         }
 
         public override bool Equals(object obj)

@@ -428,7 +428,7 @@ namespace Talledex.UAU.Dal.Entity.Models
             .Hash(NumRet_ven)
             .Hash(NumCsf_ven)
             .Hash(UtilizarDescUltimaParc_ven)
-            .Value;
+            .GetHashCode();
 
         #endregion
 

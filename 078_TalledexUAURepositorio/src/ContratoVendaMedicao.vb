@@ -12,7 +12,7 @@ Public Class ContratoVendaMedicao
 	Implements IListable
 	
 	
-	Public Sub CarregarConsulta(ByVal query As String)
+	Public Sub CarregarConsulta(ByVal query As String) Implements IListable.CarregarConsulta
 		Me.LoadFromSql(query)
 	End Sub
 	

@@ -11,7 +11,7 @@ Public Class DadosProcParam
 	Inherits _DadosProcParam
 	Implements IListable
 
-	Public Sub CarregarConsulta(ByVal query As String)
+	Public Sub CarregarConsulta(ByVal query As String) Implements IListable.CarregarConsulta
 		Me.LoadFromSql(query)
 	End Sub
 

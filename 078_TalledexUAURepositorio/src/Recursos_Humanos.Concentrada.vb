@@ -37,7 +37,7 @@ Public Class ProvDescFunc
     ''' Runs the given text with no escaping or change here. The caller supplies the complete
     ''' statement.
     ''' </summary>
-    Public Sub CarregarConsulta(query As String)
+    Public Sub CarregarConsulta(query As String) Implements IListable.CarregarConsulta
         LoadFromSql(query)
     End Sub
 
@@ -132,7 +132,7 @@ Public Class QualificacaoRh
         End Get
     End Property
 
-    Public Sub CarregarConsulta(query As String)
+    Public Sub CarregarConsulta(query As String) Implements IListable.CarregarConsulta
         LoadFromSql(query)
     End Sub
 
@@ -189,7 +189,7 @@ Public Class Questionario
         End Get
     End Property
 
-    Public Sub CarregarConsulta(query As String)
+    Public Sub CarregarConsulta(query As String) Implements IListable.CarregarConsulta
         LoadFromSql(query)
     End Sub
 
@@ -493,7 +493,7 @@ Public Class RecebidasPontuacaoCampanha
         End Get
     End Property
 
-    Public Sub CarregarConsulta(query As String)
+    Public Sub CarregarConsulta(query As String) Implements IListable.CarregarConsulta
         LoadFromSql(query)
     End Sub
 
@@ -519,7 +519,7 @@ Public Class RecebidasPontuacaoDesconto
         End Get
     End Property
 
-    Public Sub CarregarConsulta(query As String)
+    Public Sub CarregarConsulta(query As String) Implements IListable.CarregarConsulta
         LoadFromSql(query)
     End Sub
 
@@ -545,7 +545,7 @@ Public Class RecebimentoAssociativoExtrato
         End Get
     End Property
 
-    Public Sub CarregarConsulta(query As String)
+    Public Sub CarregarConsulta(query As String) Implements IListable.CarregarConsulta
         LoadFromSql(query)
     End Sub
 
@@ -586,7 +586,7 @@ Public Class ReconhecimentoJurosObra
         End Get
     End Property
 
-    Public Sub CarregarConsulta(query As String)
+    Public Sub CarregarConsulta(query As String) Implements IListable.CarregarConsulta
         LoadFromSql(query)
     End Sub
 
@@ -655,7 +655,7 @@ Public Class RegistroRecebiveisDomicilioBancario
         End Get
     End Property
 
-    Public Sub CarregarConsulta(query As String)
+    Public Sub CarregarConsulta(query As String) Implements IListable.CarregarConsulta
         LoadFromSql(query)
     End Sub
 
@@ -681,7 +681,7 @@ Public Class RegistroRecebiveisEmpreendimento
         End Get
     End Property
 
-    Public Sub CarregarConsulta(query As String)
+    Public Sub CarregarConsulta(query As String) Implements IListable.CarregarConsulta
         LoadFromSql(query)
     End Sub
 
@@ -725,7 +725,7 @@ Public Class RegistroRecebiveisQuadraTorre
         End Get
     End Property
 
-    Public Sub CarregarConsulta(query As String)
+    Public Sub CarregarConsulta(query As String) Implements IListable.CarregarConsulta
         LoadFromSql(query)
     End Sub
 
@@ -752,7 +752,7 @@ Public Class RegistroRecebiveisUnidade
         End Get
     End Property
 
-    Public Sub CarregarConsulta(query As String)
+    Public Sub CarregarConsulta(query As String) Implements IListable.CarregarConsulta
         LoadFromSql(query)
     End Sub
 
@@ -795,7 +795,7 @@ Public Class RegistrosArquivos
         End Get
     End Property
 
-    Public Sub CarregarConsulta(query As String)
+    Public Sub CarregarConsulta(query As String) Implements IListable.CarregarConsulta
         LoadFromSql(query)
     End Sub
 

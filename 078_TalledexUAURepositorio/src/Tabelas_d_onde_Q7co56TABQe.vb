@@ -36,7 +36,7 @@ Public Class Entrega
   ''' The text is passed to LoadFromSql unchanged, so the caller supplies the complete SQL
   ''' statement. Any rows loaded before are replaced.
   ''' </summary>
-  Public Sub CarregarConsulta(query As String)
+  Public Sub CarregarConsulta(query As String) Implements IListable.CarregarConsulta
     Me.LoadFromSql(query)
   End Sub
 #Region " Atributos privados "
@@ -406,7 +406,7 @@ Public Class EquipamentoProtecaoIndividual
               Return Me.DefaultView
           End Get
       End Property
-      Public Sub CarregarConsulta(query As String)
+      Public Sub CarregarConsulta(query As String) Implements IListable.CarregarConsulta
           Me.LoadFromSql(query)
       End Sub
 #Region " Tabelas Relacionadas "
@@ -946,7 +946,7 @@ Public Class EquipamentoProtecaoIndividual
       ''' <summary>
       ''' Loads the given SQL text as is, replacing any rows loaded before.
       ''' </summary>
-      Public Sub CarregarConsulta(query As String)
+      Public Sub CarregarConsulta(query As String) Implements IListable.CarregarConsulta
           Me.LoadFromSql(query)
       End Sub
 #Region " Tabelas Relacionadas "

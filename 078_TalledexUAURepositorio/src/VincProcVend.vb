@@ -13,7 +13,7 @@ Public Class VincProcVend
         End Get
     End Property
 
-    Public Sub CarregarConsulta(ByVal query As String)
+    Public Sub CarregarConsulta(ByVal query As String) Implements IListable.CarregarConsulta
         Me.LoadFromSql(query)
     End Sub
 

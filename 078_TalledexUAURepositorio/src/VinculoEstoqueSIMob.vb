@@ -14,7 +14,7 @@ Public Class VinculoEstoqueSIMob
         End Get
     End Property
 
-    Public Sub CarregarConsulta(ByVal query As String)
+    Public Sub CarregarConsulta(ByVal query As String) Implements IListable.CarregarConsulta
         Me.LoadFromSql(query)
     End Sub
 

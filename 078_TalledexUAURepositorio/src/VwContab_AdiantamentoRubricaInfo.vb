@@ -2,6 +2,7 @@
 Imports Talledex.UAU.DAL
 #End Region
 
+#If False Then
 ''' <summary>
 ''' Outer holder for the column-name class of the VwContab_AdiantamentoRubrica view. It has no
 ''' members of its own. It only groups the names that a record hands out through ColumnNames.
@@ -201,6 +202,7 @@ Public Class _VwContab_AdiantamentoRubrica
     End Class
 
 End Class
+#End If
 
 ''' <summary>
 ''' One row of the VwContab_AdiantamentoRubrica view. The column names above, the fields below and

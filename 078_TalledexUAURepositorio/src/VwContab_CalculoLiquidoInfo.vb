@@ -2,6 +2,7 @@
 Imports Talledex.UAU.DAL
 #End Region
 
+#If False Then
 ''' <summary>
 ''' Outer holder for the column-name class of the VwContab_CalculoLiquido view. It only groups the
 ''' names that a record hands out through ColumnNames.
@@ -195,6 +196,7 @@ Public Class _VwContab_CalculoLiquido
     End Class
 
 End Class
+#End If
 
 ''' <summary>
 ''' One row of the VwContab_CalculoLiquido view. The column names, fields and full constructor list

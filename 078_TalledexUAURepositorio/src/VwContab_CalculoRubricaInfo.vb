@@ -2,6 +2,7 @@
 Imports Talledex.UAU.DAL
 #End Region
 
+#If False Then
 ''' <summary>
 ''' Outer holder for the column-name class of the VwContab_CalculoRubrica view. It only groups the
 ''' names that a record hands out through ColumnNames.
@@ -200,6 +201,7 @@ Public Class _VwContab_CalculoRubrica
     End Class
 
 End Class
+#End If
 
 ''' <summary>
 ''' One row of the VwContab_CalculoRubrica view. The column names, fields and full constructor list

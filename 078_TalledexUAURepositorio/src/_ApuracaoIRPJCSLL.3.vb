@@ -403,7 +403,7 @@ Partial Public MustInherit Class _ApuracaoIRPJCSLL
 #End Region
 
 #Region "AddNew"
-    Public Sub AddNew(ByVal objApuracaoIRPJCSLLInfo As ApuracaoIRPJCSLLInfo)
+    Public Overloads Sub AddNew(ByVal objApuracaoIRPJCSLLInfo As ApuracaoIRPJCSLLInfo)
         Try
             ' Validation runs before any row is added or changed, so invalid input leaves the
             ' loaded rows untouched.

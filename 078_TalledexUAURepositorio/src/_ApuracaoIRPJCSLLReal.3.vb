@@ -189,7 +189,7 @@ Partial Public MustInherit Class _ApuracaoIRPJCSLLReal
 	''' Copies every column except Num_aicr from the info object into the current row. No
 	''' database write happens here.
 	''' </summary>
-	Public Sub AddNew(ByVal objApuracaoIRPJCSLLRealInfo As ApuracaoIRPJCSLLRealInfo)
+	Public Overloads Sub AddNew(ByVal objApuracaoIRPJCSLLRealInfo As ApuracaoIRPJCSLLRealInfo)
 	
 		Try
 

@@ -13,7 +13,7 @@ Partial Public MustInherit Class _Boleto : Inherits SqlClientEntity
     ''' <summary>
     ''' Cria um registro do tipo BoletoInfo no recordset
     ''' </summary>
-    Public Sub AddNew(ByVal objBoletoInfo As BoletoInfo)
+    Public Overloads Sub AddNew(ByVal objBoletoInfo As BoletoInfo)
         Try
             ' Validation runs before the recordset is touched, so an object that ValidaDados
             ' rejects leaves no new or half-filled row behind.

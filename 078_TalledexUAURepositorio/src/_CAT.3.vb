@@ -393,7 +393,7 @@ Partial Public MustInherit Class _CAT
 	''' Parametro de entrada um objeto CATInfo
 	''' E serão validados os valores Not null de acordo com o table scheme
 	'''</summary>
-	Public Sub AddNew(ByVal objCATInfo As CATInfo)
+	Public Overloads Sub AddNew(ByVal objCATInfo As CATInfo)
 
 		Try
 

@@ -9,7 +9,7 @@ Partial Public MustInherit Class _Calculo
     ''' loaded row has the same key. ValidaDados runs before this method moves the cursor or
     ''' adds a row, so an exception from it stops the method before either happens.
     ''' </summary>
-    Public Sub AddNew(ByVal objCalculoInfo As CalculoInfo)
+    Public Overloads Sub AddNew(ByVal objCalculoInfo As CalculoInfo)
         Try
             ValidaDados(objCalculoInfo)
             ' When the record set already holds rows, the key is looked up first. A row with

@@ -10,7 +10,7 @@ Partial Public MustInherit Class _CalculoMes
     ''' Fills a row of the loaded recordset from objCalculoMesInfo. It uses the row with the
     ''' same NumCapRH_CalM and DataFolha_CalM if one exists, and otherwise a newly added row.
     ''' </summary>
-    Public Sub AddNew(ByVal objCalculoMesInfo As CalculoMesInfo)
+    Public Overloads Sub AddNew(ByVal objCalculoMesInfo As CalculoMesInfo)
 
         ' ValidaDados runs before the row is looked up or added. Input that fails the check
         ' therefore leaves the recordset without a new, half-filled row.

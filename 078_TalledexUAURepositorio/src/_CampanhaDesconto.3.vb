@@ -5,7 +5,7 @@ Partial Public MustInherit Class _CampanhaDesconto
     ''' Fills a row of this entity from the info object. ValidaDados runs first, so invalid data
     ''' throws before any row is added or changed.
     ''' </summary>
-    Public Sub AddNew(ByVal objCampanhaDescontoInfo As CampanhaDescontoInfo)
+    Public Overloads Sub AddNew(ByVal objCampanhaDescontoInfo As CampanhaDescontoInfo)
         Try
             ValidaDados(objCampanhaDescontoInfo)
 

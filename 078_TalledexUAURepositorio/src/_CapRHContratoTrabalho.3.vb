@@ -201,7 +201,7 @@ Partial Public MustInherit Class _CapRHContratoTrabalho
     ''' the Info. Columns the Info flags as null are set null in the row instead of copied. This way
     ''' the Info's default value for an unset field never reaches the row.
     ''' </summary>
-    Public Sub AddNew(ByVal objCapRHContratoTrabalhoInfo As CapRHContratoTrabalhoInfo)
+    Public Overloads Sub AddNew(ByVal objCapRHContratoTrabalhoInfo As CapRHContratoTrabalhoInfo)
         Try
             ValidaDados(objCapRHContratoTrabalhoInfo)
 

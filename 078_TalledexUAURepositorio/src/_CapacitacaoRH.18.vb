@@ -861,11 +861,13 @@ Partial Public MustInherit Class _CapacitacaoRH
                 End Get
             End Property
 
+#If False Then
             ''' <summary>
             ''' This field is assigned in the constructor. The properties above keep no conditions
             ''' in this wrapper; they read and add them only through this JoinParameter.
             ''' </summary>
             Private _clause as JoinParameter
+#End If
         End Class
 
     End Class

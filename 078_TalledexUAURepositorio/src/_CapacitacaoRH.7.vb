@@ -12,7 +12,7 @@ Partial Public MustInherit Class _CapacitacaoRH
     ''' second. This method makes no save call; the caller must save afterwards for the row to
     ''' be stored.
     ''' </summary>
-    Public Sub AddNew(objCapacitacaoRHInfo As CapacitacaoRHInfo)
+    Public Overloads Sub AddNew(objCapacitacaoRHInfo As CapacitacaoRHInfo)
         ' Any exception is passed on unchanged, so the caller sees the same error from
         ' validation, the lookup or a column setter.
         Try

@@ -271,7 +271,7 @@ Partial Public MustInherit Class _CodigoServicoFiscal
     ''' this key, that row is overwritten instead of a second one being added. With no rows
     ''' loaded, the search is skipped and a new row is always added.
     ''' </summary>
-    Public Sub AddNew(ByVal objCodigoServicoFiscalInfo As CodigoServicoFiscalInfo)
+    Public Overloads Sub AddNew(ByVal objCodigoServicoFiscalInfo As CodigoServicoFiscalInfo)
         Try
             ' Validation runs before any row is added or changed, so invalid input leaves the
             ' loaded rows untouched.

@@ -165,12 +165,14 @@ Partial Public MustInherit Class _CodigoServicoFiscal
 				End Get
 			End Property
 
+#If False Then
 			''' <summary>
 			''' Every where property above reaches the entity and its query only through this
 			''' reference. It must point to a WhereClause whose entity has a Query before any
 			''' property is read.
 			''' </summary>
 			Private _clause as WhereClause
+#End If
 		End Class
 		#End Region	
 

@@ -447,7 +447,7 @@ Partial Public MustInherit Class _ConfigCobrancaAuto
     ''' Loads the info object into the in-memory row set without writing to the database.
     ''' Validation runs first, so an invalid object leaves the row set unchanged.
     ''' </summary>
-    Public Sub AddNew(ByVal objConfigCobrancaAutoInfo As ConfigCobrancaAutoInfo)
+    Public Overloads Sub AddNew(ByVal objConfigCobrancaAutoInfo As ConfigCobrancaAutoInfo)
         Try
             'Primeiro valida os dados do usu?rio
             Me.ValidaDados(objConfigCobrancaAutoInfo)

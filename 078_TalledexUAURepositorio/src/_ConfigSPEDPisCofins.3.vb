@@ -184,7 +184,7 @@ Partial Public MustInherit Class _ConfigSPEDPisCofins
 
 #Region " Add "
 
-    Public Sub AddNew(ByVal objConfigSPEDPisCofinsInfo As ConfigSPEDPisCofinsInfo)
+    Public Overloads Sub AddNew(ByVal objConfigSPEDPisCofinsInfo As ConfigSPEDPisCofinsInfo)
         Try
             ' Validation runs before the cursor moves or a row is appended. An info with missing
             ' required fields throws and leaves the recordset as it was.

@@ -6,6 +6,7 @@ Partial Public MustInherit Class _ConfigSPEDPisCofins
 
 #Region "Parameters"
     Partial Private Class MyFields
+#If False Then
         ''' <summary>
         ''' Each Field here is the holder for one column of the tax-settings table. The
         ''' properties below store whatever Field they are given, Nothing included, and do no
@@ -35,6 +36,7 @@ Partial Public MustInherit Class _ConfigSPEDPisCofins
         Private _CapCSLLRetida_cspc As Field
         Private _CapCSLLTotal_cspc As Field
         Private _CapCSLLCredito_cspc As Field
+#End If
 
         ''' <summary>
         ''' Getter and setter pass the stored Field through unchanged, so callers share the same

@@ -194,7 +194,7 @@ Partial Public MustInherit Class _ConfigVendasGrupoDeEmpresa
     ''' new row is added only when nothing is loaded or no loaded row matches. RowCount is an
     ''' Integer tested as a Boolean, so any nonzero count means rows are loaded.
     ''' </summary>
-    Public Sub AddNew(ByVal objConfigVendasGrupoDeEmpresaInfo As ConfigVendasGrupoDeEmpresaInfo)
+    Public Overloads Sub AddNew(ByVal objConfigVendasGrupoDeEmpresaInfo As ConfigVendasGrupoDeEmpresaInfo)
 
         Try
             ValidaDados(objConfigVendasGrupoDeEmpresaInfo)

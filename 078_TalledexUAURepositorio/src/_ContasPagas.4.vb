@@ -314,7 +314,9 @@ Partial Public MustInherit Class _ContasPagas
 #End Region
 
 #Region "Query Logic"
+#If False Then
     Private _joins As JoinsProxy
+#End If
     ''' <summary>
     ''' The proxy is created and registered with the query on first access only. Later reads
     ''' return the same instance, so SetJoins runs once per entity.
@@ -407,7 +409,7 @@ Partial Public MustInherit Class _ContasPagas
     ''' Copies every field of the record into either the row with the same primary key or a new
     ''' row. No database command runs here.
     ''' </summary>
-    Public Sub AddNew(ByVal objContasPagasInfo As ContasPagasInfo)
+    Public Overloads Sub AddNew(ByVal objContasPagasInfo As ContasPagasInfo)
 
         Try
 

@@ -13,7 +13,7 @@ Partial Public MustInherit Class _ContasReceber
     ''' Prepara a tabela para ser inserida ou alterada uma parcela de um contas a receber
     ''' </summary>
     ''' <param name="objContasReceberInfo">Objeto do tipo de negócio ContasReceberInfo</param>
-    Public Sub AddNew(ByVal objContasReceberInfo As ContasReceberInfo)
+    Public Overloads Sub AddNew(ByVal objContasReceberInfo As ContasReceberInfo)
         Try
             ' Validation runs before the cursor moves or a row is appended, so a rejected object
             ' leaves the current position and the loaded rows as they were.

@@ -9,7 +9,7 @@ Partial Public MustInherit Class _ContasReceberHist
     ''' that row is overwritten; otherwise a new row is added. Only the in-memory row set changes
     ''' here; nothing in this method writes to the database.
     ''' </summary>
-    Public Sub AddNew(objContasReceberHistInfo As ContasReceberHistInfo)
+    Public Overloads Sub AddNew(objContasReceberHistInfo As ContasReceberHistInfo)
 
         Try
             ' Validation runs before any row is added or moved to. If it throws, the row set is

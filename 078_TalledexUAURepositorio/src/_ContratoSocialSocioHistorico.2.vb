@@ -67,7 +67,7 @@ Partial Public Class _ContratoSocialSocioHistorico
 	''' </summary>
 	''' <param name="objContratoSocialSocioHistoricoInfo"></param>
 	''' <remarks></remarks>
-	Public Sub AddNew( ByVal objContratoSocialSocioHistoricoInfo AS ContratoSocialSocioHistoricoInfo  )
+	Public Overloads Sub AddNew( ByVal objContratoSocialSocioHistoricoInfo AS ContratoSocialSocioHistoricoInfo  )
 	
 		Try	
 

@@ -218,7 +218,7 @@ Partial Public MustInherit Class _ContratoVenda
 
 #Region " AddNew "
 
-    Public Sub AddNew(ByVal objContratoVendaInfo As ContratoVendaInfo)
+    Public Overloads Sub AddNew(ByVal objContratoVendaInfo As ContratoVendaInfo)
         Try
             ' Validation runs before any row is added or located, so an info object with
             ' missing required fields never changes the record set.

@@ -6,6 +6,7 @@ Partial Public MustInherit Class _ContratoVendaHist
     Inherits SqlClientEntity
 
 #Region " Propriedades obtidas do banco de dados "
+#If False Then
     ''' <summary>
     ''' Retorna ou define o valor da coluna Empresa_conv.
     ''' </summary>
@@ -180,6 +181,7 @@ Partial Public MustInherit Class _ContratoVendaHist
     ''' Retorna ou define o valor da coluna MunicipioPorAcomp_conv.
     ''' </summary>
     Overridable Property MunicipioPorAcomp_conv() As Byte
+#End If
 
 #End Region
 #Region "Métodos Públicos"
@@ -188,7 +190,7 @@ Partial Public MustInherit Class _ContratoVendaHist
     ''' Copies an info object into the loaded rows. If the view already has a row with the same key,
     ''' that row is overwritten in place. Otherwise a new row is appended.
     ''' </summary>
-    Public Sub AddNew(ByVal objContratoVendaHistInfo As ContratoVendaHistInfo)
+    Public Overloads Sub AddNew(ByVal objContratoVendaHistInfo As ContratoVendaHistInfo)
         Try
             ' Validation runs first, so a rejected info never moves the view's cursor and never
             ' leaves a half-filled new row behind.

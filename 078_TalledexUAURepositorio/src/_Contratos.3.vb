@@ -12,7 +12,7 @@ Partial Public MustInherit Class _Contratos
     ''' key. Validation comes first, so an invalid contract throws before any row is added or
     ''' changed.
     ''' </summary>
-    Public Sub AddNew(ByVal objContratosInfo As ContratosInfo)
+    Public Overloads Sub AddNew(ByVal objContratosInfo As ContratosInfo)
 
         Try
 

@@ -136,7 +136,7 @@ Partial Public MustInherit Class _ControleComissao
 	''' Validation runs before the recordset is touched. An invalid object therefore leaves the
 	''' cursor where it was.
 	''' </summary>
-	Public Sub AddNew(ByVal objControleComissaoInfo As ControleComissaoInfo)
+	Public Overloads Sub AddNew(ByVal objControleComissaoInfo As ControleComissaoInfo)
 		Try
 			'Valida os dados que serão inseridos
 			ValidaDados(objControleComissaoInfo)

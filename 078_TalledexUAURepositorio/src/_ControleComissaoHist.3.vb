@@ -234,7 +234,7 @@ Partial Public MustInherit Class _ControleComissaoHist
 
 #Region " Insert "
 
-    Public Sub AddNew(ByVal objControleComissaoHistInfo As ControleComissaoHistInfo)
+    Public Overloads Sub AddNew(ByVal objControleComissaoHistInfo As ControleComissaoHistInfo)
         Try
             ' Validation runs before any row is found or added, so a missing Obra_ctrc leaves the
             ' loaded rows untouched.

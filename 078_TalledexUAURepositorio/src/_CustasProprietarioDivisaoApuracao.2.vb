@@ -58,7 +58,7 @@ Partial Public MustInherit Class _CustasProprietarioDivisaoApuracao
 #End Region
 
 #Region "AddNew"	
-	Public Sub AddNew(objCustasProprietarioDivisaoApuracaoInfo As CustasProprietarioDivisaoApuracaoInfo)
+	Public Overloads Sub AddNew(objCustasProprietarioDivisaoApuracaoInfo As CustasProprietarioDivisaoApuracaoInfo)
 		Try
 			ValidaDados(objCustasProprietarioDivisaoApuracaoInfo)
 

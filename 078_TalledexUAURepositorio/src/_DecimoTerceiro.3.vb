@@ -3,6 +3,7 @@ Imports Talledex.UAU.DAL
 Partial Public MustInherit Class _DecimoTerceiro
     Inherits SqlClientEntity
 
+#If False Then
     ''' <summary>
     ''' One row per employee and payroll date. DataFolha_DTer plus NumCapRH_DTer identify the row,
     ''' and Delete builds its key search from those two fields alone.
@@ -47,6 +48,7 @@ Partial Public MustInherit Class _DecimoTerceiro
     Public Overridable Property BaseBrutaIRRF_Dter() As Double
     Public Overridable Property VlrDedIRRFPensao_Dter() As Double
     Public Overridable Property IndicaCalculoIRRF_Dter() As Byte
+#End If
 
     ''' <summary>
     ''' Collects the name of every missing required field before throwing, so one call reports all

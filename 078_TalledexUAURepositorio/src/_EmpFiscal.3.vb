@@ -12,7 +12,7 @@ Partial Public MustInherit Class _EmpFiscal
     ''' Empresa_efisc is already loaded, that row is overwritten in place, so calling this twice
     ''' with one key does not leave two new rows.
     ''' </summary>
-    Public Sub AddNew(ByVal objEmpFiscalInfo As EmpFiscalInfo)
+    Public Overloads Sub AddNew(ByVal objEmpFiscalInfo As EmpFiscalInfo)
         'Preparação do ambiente para receber novo registro, incluindo valores default para as colunas.
 
         Try

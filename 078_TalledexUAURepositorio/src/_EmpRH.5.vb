@@ -12,7 +12,7 @@ Partial Public MustInherit Class _EmpRH
     ''' Empresa_erh when one is loaded. Validation runs first, so invalid data never reaches the
     ''' row.
     ''' </summary>
-    Public Sub AddNew(ByVal objEmpRHInfo As EmpRHInfo)
+    Public Overloads Sub AddNew(ByVal objEmpRHInfo As EmpRHInfo)
 
         Try
 

@@ -19,12 +19,14 @@ Partial Public MustInherit Class _EmpresaESocial
 
 		Partial Public Class TearOffJoinParameter
 
+#If False Then
 			''' <summary>
 			''' This is the join whose JoinConditions dictionary, keyed by condition name, holds the
 			''' conditions these properties create. All of them read and write it without a null
 			''' check, so it must be set before any property is read.
 			''' </summary>
 			Private _clause As Talledex.UAU.DAL.JoinParameter
+#End If
 
 			''' <summary>
 			''' Returns a JoinCondition object with the condition IndSocioOstensivo_empes.

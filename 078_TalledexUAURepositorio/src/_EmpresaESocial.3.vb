@@ -7,6 +7,7 @@ Partial Public MustInherit Class _EmpresaESocial
 
 #Region " MyFields Class "
     Partial Class MyFields
+#If False Then
         ''' <summary>
         ''' TabelaRelativa: EmpresaESocial
         ''' Campo: ES_NumProcDeficiencia_empes
@@ -123,6 +124,7 @@ Partial Public MustInherit Class _EmpresaESocial
         ''' Tipo c#: bool
         ''' </summary>
         Public IndOptRegEletron_empes As Field
+#End If
 
     End Class
 #End Region

@@ -1,7 +1,7 @@
 Partial Public MustInherit Class _EmpresaESocial
     Inherits Talledex.UAU.DAL.SqlClientEntity
 
-    Public Sub AddNew(ByVal objEmpresaESocialInfo As EmpresaESocialInfo)
+    Public Overloads Sub AddNew(ByVal objEmpresaESocialInfo As EmpresaESocialInfo)
 
         Try
 

@@ -75,6 +75,7 @@ Partial Public MustInherit Class _EmpresaESocial
 
         End Sub
 
+#If False Then
         ''' <summary>
         ''' The attribute keeps this nested type out of COM type exposure while the surrounding
         ''' types follow their own settings.
@@ -495,6 +496,7 @@ Partial Public MustInherit Class _EmpresaESocial
             ''' </summary>
             Private _clause as AggregateClause
         End Class
+#End If
 
     End Class
 

@@ -15,7 +15,7 @@ Partial Public MustInherit Class _Empresas
     ''' overwrite that row instead of adding a duplicate. A new row is added only when the row
     ''' set is empty or the key is not found. Nothing is written to the database here.
     ''' </summary>
-    Public Sub AddNew(ByVal objEmpresasInfo As EmpresasInfo)
+    Public Overloads Sub AddNew(ByVal objEmpresasInfo As EmpresasInfo)
         Try
 
             ValidaDados(objEmpresasInfo)

@@ -471,7 +471,7 @@ Partial Public MustInherit Class _EventoPendente
 	''' Copies a validated record into this entity. When a row with the same key is found, that row
 	''' is overwritten. Otherwise a new row is added.
 	''' </summary>
-	Public Sub AddNew(ByVal objEventoPendenteInfo As EventoPendenteInfo)		
+	Public Overloads Sub AddNew(ByVal objEventoPendenteInfo As EventoPendenteInfo)		
 		Try			
 			' Validation runs before any row is added or searched for, so invalid input throws
 			' without leaving a new blank row behind.

@@ -337,7 +337,7 @@ Partial Public MustInherit Class _ExtratoAuditoria
     ''' Standard AddNew for saving a business object. 
     ''' </summary>
     ''' <param name="objExtratoAuditoriaInfo">ExtratoAuditoriaInfo objExtratoAuditoriaInfoObject</param>
-    Public Sub AddNew(objExtratoAuditoriaInfo As ExtratoAuditoriaInfo)
+    Public Overloads Sub AddNew(objExtratoAuditoriaInfo As ExtratoAuditoriaInfo)
 
 
         Try

@@ -10,7 +10,7 @@ Partial Public MustInherit Class _Ferias
     ''' the same primary key is already loaded, that row is overwritten in place. Otherwise a new
     ''' row is appended.
     ''' </summary>
-    Public Sub AddNew(ByVal objFeriasInfo As FeriasInfo)
+    Public Overloads Sub AddNew(ByVal objFeriasInfo As FeriasInfo)
        Try
 		   ' Validation runs before any row is added or positioned, so a rejected record leaves
 		   ' the loaded data and cursor untouched.

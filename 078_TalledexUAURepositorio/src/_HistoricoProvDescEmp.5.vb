@@ -13,7 +13,7 @@ Partial Public MustInherit Class _HistoricoProvDescEmp
     ''' reaches the row. If a row with the same key is already loaded, that row is overwritten
     ''' instead of a second one being added.
     ''' </summary>
-    Public Sub AddNew(ByVal objHistoricoProvDescEmpInfo As HistoricoProvDescEmpInfo)
+    Public Overloads Sub AddNew(ByVal objHistoricoProvDescEmpInfo As HistoricoProvDescEmpInfo)
         Try
             ValidaDados(objHistoricoProvDescEmpInfo)
             ' With no rows loaded there is nothing to search, so a new row is added straight

@@ -81,7 +81,7 @@ Partial Public MustInherit Class _HistoricoProvDescFunc
     ''' Validates the info, then positions on an existing or new row and copies every column
     ''' into it.
     ''' </summary>
-    Public Sub AddNew(ByVal objHistoricoProvDescFuncInfo As HistoricoProvDescFuncInfo)
+    Public Overloads Sub AddNew(ByVal objHistoricoProvDescFuncInfo As HistoricoProvDescFuncInfo)
 
         Try
 

@@ -103,6 +103,7 @@ Partial Public MustInherit Class _InsumosGeral
 	<System.Runtime.InteropServices.ComVisible(False)> _
 	Partial Public Class WhereClause
 
+#If False Then
 		''' <summary>
 		''' There is one filter parameter per column, named after the column with a leading
 		''' underscore and a trailing _W. Nothing here assigns them, so each stays Nothing until it
@@ -168,6 +169,7 @@ Partial Public MustInherit Class _InsumosGeral
 		''' single column.
 		''' </summary>
 		Private _entity As BusinessEntity
+#End If
 		Private _tearOff As TearOffWhereParameter
 	End Class
 #End Region

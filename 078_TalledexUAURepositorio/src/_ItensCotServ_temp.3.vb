@@ -150,7 +150,7 @@ Partial Public MustInherit Class _ItensCotServ_temp
 	''' Copies an info object into the current row of the loaded recordset, either adding a new row
 	''' or reusing the one with the same key.
 	''' </summary>
-	Public Sub AddNew(ByVal objItensCotServ_tempInfo As ItensCotServ_tempInfo)
+	Public Overloads Sub AddNew(ByVal objItensCotServ_tempInfo As ItensCotServ_tempInfo)
 		Try
 
 			Me.ValidaDados(objItensCotServ_tempInfo)

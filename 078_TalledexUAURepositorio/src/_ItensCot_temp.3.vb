@@ -418,7 +418,7 @@ Partial Public MustInherit Class _ItensCot_temp
         End Try
     End Sub
 
-    Public Sub AddNew(ByVal objItensCot_tempInfo As ItensCot_tempInfo)
+    Public Overloads Sub AddNew(ByVal objItensCot_tempInfo As ItensCot_tempInfo)
         Try
             ' Validation runs before the key search, so Obra_temp and Insumo_temp are never
             ' Nothing when FindByPrimaryKey runs.

@@ -8,7 +8,7 @@ Partial Public MustInherit Class _ItensCot_temp
     ''' Deletes one item line by its key, in the database and then in the loaded records, keeping
     ''' the caller's position and filter.
     ''' </summary>
-    Public Sub Delete(ByVal objItensCot_tempInfo As ItensCot_tempInfo)
+    Public Overloads Sub Delete(ByVal objItensCot_tempInfo As ItensCot_tempInfo)
 
         Dim objItensCot_temp As New ItensCot_temp
 

@@ -229,7 +229,7 @@ Partial Public MustInherit Class _ItensNotaFiscal
 	''' Adiciona ou atualiza um objeto <see cref="ItensNotaFiscalInfo" /> na tabela ItensNotaFiscal.
 	''' </summary>
 	''' <param name="objItensNotaFiscalInfo"></param>
-	Public Sub AddNew(ByVal objItensNotaFiscalInfo As ItensNotaFiscalInfo)
+	Public Overloads Sub AddNew(ByVal objItensNotaFiscalInfo As ItensNotaFiscalInfo)
 		' The Try only rethrows. A bare Throw keeps the original exception and its stack
 		' trace, so callers see the failure from ValidaDados or the base class unchanged.
 		Try

@@ -9,7 +9,7 @@ Partial Public MustInherit Class _ItensNotaFiscalEntProduto
     ''' overwritten in place; otherwise a new row is appended. ValidaDados runs first, so any
     ''' exception it throws leaves the current record untouched.
     ''' </summary>
-    Public Sub AddNew(ByVal objItensNotaFiscalEntProdutoInfo As ItensNotaFiscalEntProdutoInfo)
+    Public Overloads Sub AddNew(ByVal objItensNotaFiscalEntProdutoInfo As ItensNotaFiscalEntProdutoInfo)
         Try
             ' Validação dos dados antes da inclusão.
             ValidaDados(objItensNotaFiscalEntProdutoInfo)

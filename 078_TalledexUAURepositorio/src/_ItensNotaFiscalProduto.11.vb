@@ -192,6 +192,7 @@ Partial Public MustInherit Class _ItensNotaFiscalProduto
 
     Partial Private Class MyFields
 
+#If False Then
         ''' <summary>
         ''' Each property is named exactly like its ColumnNames constant, including the _Infp
         ''' spellings. Keep the two lists in step when a column is added or renamed.
@@ -214,6 +215,7 @@ Partial Public MustInherit Class _ItensNotaFiscalProduto
         Public Property ValBaseIcms_Infp As UAUADODB.Field
         Public Property ValIcmsProd_infp As UAUADODB.Field
         Public Property St_infp As UAUADODB.Field
+#End If
 
     End Class
 

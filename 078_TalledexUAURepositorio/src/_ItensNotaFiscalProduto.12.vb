@@ -6,6 +6,7 @@ Partial Public MustInherit Class _ItensNotaFiscalProduto
 
 #Region "Fields"
     Partial Private Class MyFields
+#If False Then
         ''' <summary>
         ''' Each property holds one UAUADODB.Field of the current record, and values are read and
         ''' written through that field. An auto-property of this reference type starts as Nothing,
@@ -41,6 +42,7 @@ Partial Public MustInherit Class _ItensNotaFiscalProduto
         Public Property ValIsentaSeguro_infp As UAUADODB.Field
         Public Property ValBaseICMSDespAcess_infp As UAUADODB.Field
         Public Property ValICMSDespAcess_infp As UAUADODB.Field
+#End If
         Public Property ValOutrasDespAcess_infp As UAUADODB.Field
         Public Property ValIsentaDespAcess_infp As UAUADODB.Field
         Public Property ValBaseICMSSub_infp As UAUADODB.Field

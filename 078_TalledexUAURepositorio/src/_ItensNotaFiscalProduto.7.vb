@@ -7,7 +7,7 @@ Partial Public MustInherit Class _ItensNotaFiscalProduto
     ''' key when found, otherwise a new one. Nearly every field is copied, each nullable column
     ''' keeping null when the source has it null.
     ''' </summary>
-    Public Sub AddNew(ByVal objItensNotaFiscalProdutoInfo As ItensNotaFiscalProdutoInfo)
+    Public Overloads Sub AddNew(ByVal objItensNotaFiscalProdutoInfo As ItensNotaFiscalProdutoInfo)
         Try
             ' Validation runs before any row is searched, added or changed. An item that fails is
             ' rejected without this method touching the loaded rows.

@@ -184,6 +184,7 @@ Partial MustInherit Class _MapaOrcamentoAtualizado
         Public Property PorcCustoImovelVend_moa() As UAUADODB.Field
         Public Property ValPermutaTer_moa() As UAUADODB.Field
         Public Property ValPermutaBaixa_moa() As UAUADODB.Field
+#If False Then
         Public Property ValSaldoIniComis_moa() As UAUADODB.Field
         Public Property ValCustoIncorridoAcum_moa() As UAUADODB.Field
         Public Property AvpAteHabite_moa() As UAUADODB.Field
@@ -287,6 +288,7 @@ Partial MustInherit Class _MapaOrcamentoAtualizado
         Public Property PorcBaseCSLLExcedente_moa() As UAUADODB.Field
         Public Property ValLimiteMajoracao_moa() As UAUADODB.Field
         Public Property PorcMajoracao_moa() As UAUADODB.Field
+#End If
     End Class
 
 End Class

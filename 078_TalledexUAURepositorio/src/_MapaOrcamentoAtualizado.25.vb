@@ -15,12 +15,14 @@ Partial Public MustInherit Class _MapaOrcamentoAtualizado
 
 		Partial Public Class TearOffJoinParameter
 
+#If False Then
 			''' <summary>
 			''' Every property in this class reads this clause's JoinConditions and may add to them.
 			''' It must be set before any property is read, or the first access throws a
 			''' NullReferenceException.
 			''' </summary>
 			Private _clause As Talledex.UAU.DAL.JoinParameter
+#End If
 
 
 			''' <summary>

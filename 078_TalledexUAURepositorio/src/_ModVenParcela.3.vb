@@ -296,7 +296,7 @@ Partial Public MustInherit Class _ModVenParcela
   ''' overwrites it in place instead of adding a duplicate. A new row is added only when no match
   ''' exists or nothing is loaded.
   ''' </summary>
-  Public Sub AddNew(ByVal objModVenParcelaInfo As ModVenParcelaInfo)
+  Public Overloads Sub AddNew(ByVal objModVenParcelaInfo As ModVenParcelaInfo)
     Try
       ValidaDados(objModVenParcelaInfo)
       If Not Me.RowCount = 0 Then

@@ -5,10 +5,14 @@ Partial Public MustInherit Class _ModVenParcela
 	Inherits Talledex.UAU.DAL.SqlClientEntity
 
 	#Region "JoinParameter TearOff's"
+#If False Then
 	<System.Runtime.InteropServices.ComVisible(false)> _
+#End If
 	Partial Public class JoinClause
 
+#If False Then
 		<System.Runtime.InteropServices.ComVisible(false)> _
+#End If
 		Partial Public class TearOffJoinParameter
 
 			#Region "TearOff's"

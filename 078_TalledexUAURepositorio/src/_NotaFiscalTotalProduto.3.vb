@@ -161,7 +161,7 @@ Partial Public MustInherit Class _NotaFiscalTotalProduto
     ''' and invoice number is already loaded, that row is overwritten instead of a duplicate being
     ''' added.
     ''' </summary>
-    Public Sub AddNew(ByVal objNotaFiscalTotalProdutoInfo As NotaFiscalTotalProdutoInfo)
+    Public Overloads Sub AddNew(ByVal objNotaFiscalTotalProdutoInfo As NotaFiscalTotalProdutoInfo)
 
         Try
 

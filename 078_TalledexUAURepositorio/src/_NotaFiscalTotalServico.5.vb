@@ -183,7 +183,7 @@ Partial Public MustInherit Class _NotaFiscalTotalServico
     ''' Copies the info into the loaded set. If a row with the same key is already loaded, that
     ''' row is overwritten instead of a second one being added.
     ''' </summary>
-    Public Sub AddNew(ByVal objNotaFiscalTotalServicoInfo As NotaFiscalTotalServicoInfo)
+    Public Overloads Sub AddNew(ByVal objNotaFiscalTotalServicoInfo As NotaFiscalTotalServicoInfo)
         Try
             ValidaDados(objNotaFiscalTotalServicoInfo)
             ' An empty set cannot hold the key, so the lookup is skipped and a row is added

@@ -6,6 +6,7 @@ Imports Talledex.UAU.DAL
 Partial Public MustInherit Class _NotaFiscalTotalServico
     Inherits Talledex.UAU.DAL.SqlClientEntity
     Partial Private Class MyFields
+#If False Then
         ''' <summary>
         ''' These properties are auto-implemented with public setters, so each holds Nothing
         ''' until something assigns it. Code that reads one of these column fields must handle
@@ -17,6 +18,7 @@ Partial Public MustInherit Class _NotaFiscalTotalServico
         Public Property ValIBSMunicipio_nfts() As UAUADODB.Field
         Public Property PorcentReducaoCBS_nfts() As UAUADODB.Field
         Public Property PorcentReducaoIBS_nfts() As UAUADODB.Field
+#End If
     End Class
     <System.Runtime.InteropServices.ComVisible(False)> _
     Partial Public Class WhereClause

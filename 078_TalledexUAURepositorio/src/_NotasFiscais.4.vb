@@ -17,7 +17,7 @@ Partial Public MustInherit Class _NotasFiscais
     ''' already holds a row with the same key, that row is overwritten instead of a second one being
     ''' added.
     ''' </summary>
-    Public Sub AddNew(ByVal objNotasFiscaisInfo As NotasFiscaisInfo)
+    Public Overloads Sub AddNew(ByVal objNotasFiscaisInfo As NotasFiscaisInfo)
         Try
             ValidaDados(objNotasFiscaisInfo)
 

@@ -17,11 +17,13 @@ Partial Public MustInherit Class _NotasFiscais
 #Region "TearOff's"
 		Partial Public Class TearOffWhereParameter
 
+#If False Then
 			''' <summary>
 			''' The clause this tear-off writes into. It must be set before any property below is
 			''' read, or the getter fails with a NullReferenceException.
 			''' </summary>
 			Private _clause As WhereClause
+#End If
 
 #Region "WhereParameter TearOff's"
 			''' <summary>

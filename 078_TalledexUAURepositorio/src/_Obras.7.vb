@@ -11,7 +11,7 @@ Partial Public MustInherit Class _Obras
     ''' already loaded with the same primary key. Validation runs first, so invalid data throws
     ''' before any row is added or changed.
     ''' </summary>
-    Public Sub AddNew(ByVal objObrasInfo As ObrasInfo)
+    Public Overloads Sub AddNew(ByVal objObrasInfo As ObrasInfo)
         Try
             ValidaDados(objObrasInfo)
             ' With Option Strict Off the row count converts to Boolean: 0 is False and any other

@@ -12,10 +12,12 @@ Partial Public MustInherit Class _ParametroCobranca
 
 
 #Region " Class Member Declarations "
+#If False Then
 	Private fields As MyFields
 	Private _whereClause As WhereClause
 	Private _aggregateClause As AggregateClause
 	Private _joins As JoinsProxy
+#End If
 
 	Public Overridable Property s_CobCompartilhada_pcb As String
     	Get

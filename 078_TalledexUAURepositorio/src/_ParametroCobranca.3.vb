@@ -6,7 +6,7 @@ Partial Public MustInherit Class _ParametroCobranca
     ''' Num_pcb, that row is reused; otherwise a new row is added. Then every field is copied from
     ''' the info object.
     ''' </summary>
-    Public Sub AddNew(ByVal objParametroCobrancaInfo As ParametroCobrancaInfo)
+    Public Overloads Sub AddNew(ByVal objParametroCobrancaInfo As ParametroCobrancaInfo)
         Try
             ' Validation runs before any row is added or positioned, so if it throws, the table
             ' stays as it was.

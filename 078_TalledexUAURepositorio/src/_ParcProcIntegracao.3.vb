@@ -6,7 +6,7 @@ Partial Public MustInherit Class _ParcProcIntegracao
     ''' key is already loaded, that row is overwritten instead of a second one being added, so
     ''' calling this twice with one key leaves one row.
     ''' </summary>
-    Public Sub AddNew(ByVal objParcProcIntegracaoInfo As ParcProcIntegracaoInfo)
+    Public Overloads Sub AddNew(ByVal objParcProcIntegracaoInfo As ParcProcIntegracaoInfo)
         Try
             ' Validation runs before any row is touched, so a rejected info leaves the current
             ' position and the loaded rows unchanged.

@@ -11,331 +11,441 @@ Partial Public MustInherit Class _Parc_Proc
 #Region "Declaração de Campos"
 
 #Region "Empresa_proc"
+#If False Then
   Public Overridable Property Empresa_proc() As Int16
+#End If
 
 
 #End Region
 
 #Region "Obra_Proc"
+#If False Then
   Public Overridable Property Obra_Proc() As String
+#End If
 
 
 #End Region
 
 #Region "Num_Proc"
+#If False Then
   Public Overridable Property Num_Proc() As Integer
+#End If
 
 
 #End Region
 
 #Region "NumParc_Proc"
+#If False Then
   Public Overridable Property NumParc_Proc() As Int16
+#End If
 
 
 #End Region
 
 #Region "DtVencParc_Proc"
+#If False Then
   Public Overridable Property DtVencParc_Proc() As Date
+#End If
 
 
 #End Region
 
 #Region "DtPagParc_Proc"
+#If False Then
   Public Overridable Property DtPagParc_Proc() As Date
+#End If
 
 
 #End Region
 
 #Region "ValorParc_Proc"
+#If False Then
   Public Overridable Property ValorParc_Proc() As Double
+#End If
 
 
 #End Region
 
 #Region "ProvParc_Proc"
+#If False Then
   Public Overridable Property ProvParc_Proc() As Byte
+#End If
 
 
 #End Region
 
 #Region "VlDocFisc_Proc"
+#If False Then
   Public Overridable Property VlDocFisc_Proc() As Double
+#End If
 
 
 #End Region
 
 #Region "StatusParc_proc"
+#If False Then
   Public Overridable Property StatusParc_proc() As Byte
+#End If
 
 
 #End Region
 
 #Region "BanContParc_proc"
+#If False Then
   Public Overridable Property BanContParc_proc() As Int16
+#End If
 
 
 #End Region
 
 #Region "Conta_Proc"
+#If False Then
   Public Overridable Property Conta_Proc() As String
+#End If
 
 
 #End Region
 
 #Region "TipopagParc_proc"
+#If False Then
   Public Overridable Property TipopagParc_proc() As String
+#End If
 
 
 #End Region
 
 #Region "PrioParc_Proc"
+#If False Then
   Public Overridable Property PrioParc_Proc() As Byte
+#End If
 
 
 #End Region
 
 #Region "UsrConfDt_Proc"
+#If False Then
   Public Overridable Property UsrConfDt_Proc() As String
+#End If
 
 
 #End Region
 
 #Region "UsrConfVl_Proc"
+#If False Then
   Public Overridable Property UsrConfVl_Proc() As String
+#End If
 
 
 #End Region
 
 #Region "UsrConfQdade_Proc"
+#If False Then
   Public Overridable Property UsrConfQdade_Proc() As String
+#End If
 
 
 #End Region
 
 #Region "UsrConfEmiss_Proc"
+#If False Then
   Public Overridable Property UsrConfEmiss_Proc() As String
+#End If
 
 
 #End Region
 
 #Region "Conf_Proc"
+#If False Then
   Public Overridable Property Conf_Proc() As String
+#End If
 
 
 #End Region
 
 #Region "ConfEmissao_Proc"
+#If False Then
   Public Overridable Property ConfEmissao_Proc() As Byte
+#End If
 
 
 #End Region
 
 #Region "TipoChq_Proc"
+#If False Then
   Public Overridable Property TipoChq_Proc() As String
+#End If
 
 
 #End Region
 
 #Region "ChqNome_Proc"
+#If False Then
   Public Overridable Property ChqNome_Proc() As String
+#End If
 
 
 #End Region
 
 #Region "AcrescParc_Proc"
+#If False Then
   Public Overridable Property AcrescParc_Proc() As Double
+#End If
 
 
 #End Region
 
 #Region "DescParc_Proc"
+#If False Then
   Public Overridable Property DescParc_Proc() As Double
+#End If
 
 
 #End Region
 
 #Region "DocEntreg_Proc"
+#If False Then
   Public Overridable Property DocEntreg_Proc() As Byte
+#End If
 
 
 #End Region
 
 #Region "DataConfDt_Proc"
+#If False Then
   Public Overridable Property DataConfDt_Proc() As Date
+#End If
 
 
 #End Region
 
 #Region "DataConfVl_Proc"
+#If False Then
   Public Overridable Property DataConfVl_Proc() As Date
+#End If
 
 
 #End Region
 
 #Region "DataConfQdade_Proc"
+#If False Then
   Public Overridable Property DataConfQdade_Proc() As Date
+#End If
 
 
 #End Region
 
 #Region "CodigoBarra_Proc"
+#If False Then
   Public Overridable Property CodigoBarra_Proc() As String
+#End If
 
 
 #End Region
 
 #Region "StatusBoleto_Proc"
+#If False Then
   Public Overridable Property StatusBoleto_Proc() As Byte
+#End If
 
 
 #End Region
 
 #Region "Grupo_Proc"
+#If False Then
   Public Overridable Property Grupo_Proc() As String
+#End If
 
 
 #End Region
 
 #Region "DocFiscal_Proc"
+#If False Then
   Public Overridable Property DocFiscal_Proc() As String
+#End If
 
 
 #End Region
 
 #Region "ObsPag_Proc"
+#If False Then
   Public Overridable Property ObsPag_Proc() As String
+#End If
 
 
 #End Region
 
 #Region "ObsEntreg_Proc"
+#If False Then
   Public Overridable Property ObsEntreg_Proc() As String
+#End If
 
 
 #End Region
 
 #Region "DtDocFisc_Proc"
+#If False Then
   Public Overridable Property DtDocFisc_Proc() As Date
+#End If
 
 
 #End Region
 
 #Region "DtEnvio_Proc"
+#If False Then
   Public Overridable Property DtEnvio_Proc() As Date
+#End If
 
 
 #End Region
 
 #Region "AgCedente_Proc"
+#If False Then
   Public Overridable Property AgCedente_Proc() As String
+#End If
 
 
 #End Region
 
 #Region "CodigoCedente_Proc"
+#If False Then
   Public Overridable Property CodigoCedente_Proc() As String
+#End If
 
 
 #End Region
 
 #Region "NossoNumero_Proc"
+#If False Then
   Public Overridable Property NossoNumero_Proc() As String
+#End If
 
 
 #End Region
 
 #Region "ObraFisc_Proc"
+#If False Then
   Public Overridable Property ObraFisc_Proc() As String
+#End If
 
 
 #End Region
 
 #Region "EndEntr_Proc"
+#If False Then
   Public Overridable Property EndEntr_Proc() As String
+#End If
 
 
 #End Region
 
 #Region "EndPag_Proc"
+#If False Then
   Public Overridable Property EndPag_Proc() As String
+#End If
 
 
 #End Region
 
 #Region "NumReg_Proc"
+#If False Then
   Public Overridable Property NumReg_Proc() As Int16
+#End If
 
 
 #End Region
 
 #Region "HistLanc_Proc"
+#If False Then
   Public Overridable Property HistLanc_Proc() As String
+#End If
 
 
 #End Region
 
 #Region "CategMovFin_Proc"
+#If False Then
   Public Overridable Property CategMovFin_Proc() As String
+#End If
 
 
 #End Region
 
 #Region "HistLancPago_Proc"
+#If False Then
   Public Overridable Property HistLancPago_Proc() As String
+#End If
 
 
 #End Region
 
 #Region "ConvenioConta_Proc"
+#If False Then
   Public Overridable Property ConvenioConta_Proc() As String
+#End If
 
 
 #End Region
 
 #Region "DataAprovEmissao_proc"
+#If False Then
   Public Overridable Property DataAprovEmissao_proc() As Date
+#End If
 
 
 #End Region
 
 #Region "UsrAprovEmissao_proc"
+#If False Then
   Public Overridable Property UsrAprovEmissao_proc() As String
+#End If
 
 
 #End Region
 
 #Region "DataInicioCorrecao_Proc"
+#If False Then
   Public Overridable Property DataInicioCorrecao_Proc() As Date
+#End If
 
 
 #End Region
 
 #Region "IndiceReajuste_proc"
+#If False Then
   Public Overridable Property IndiceReajuste_proc() As String
+#End If
 
 
 #End Region
 
 #Region "EnviadoComoRiscoSacado_proc"
+#If False Then
   Public Overridable Property EnviadoComoRiscoSacado_proc() As Boolean
+#End If
 
 
 #End Region
 
 #Region "CodPesNovoBeneficiario_proc"
+#If False Then
   Public Overridable Property CodPesNovoBeneficiario_proc() As Integer
+#End If
 
 
 #End Region
 
 #Region "PixCopiaCola_Proc"
+#If False Then
   Public Overridable Property PixCopiaCola_Proc() As String
+#End If
 
 
 #End Region
 
 #Region "PixTxid_Proc"
+#If False Then
   Public Overridable Property PixTxid_Proc() As String
+#End If
 
 
 #End Region
@@ -348,7 +458,7 @@ Partial Public MustInherit Class _Parc_Proc
   ''' row when no row with that key exists. Adding an installment whose key is already loaded
   ''' overwrites that row's fields instead of creating a second row.
   ''' </summary>
-  Public Sub AddNew(ByVal objParc_ProcInfo As Parc_ProcInfo)
+  Public Overloads Sub AddNew(ByVal objParc_ProcInfo As Parc_ProcInfo)
     ' ValidaDados runs before any record-set change. If it throws, nothing has been searched,
     ' added or repositioned.
     Try

@@ -237,7 +237,7 @@ Partial Public MustInherit Class _Patrimonio
 #Disable Warning BC42301 ' Comentário XML não processado. Sintaxe de comentário XML inválida. Um nome de elemento XML é obrigatório.
   '/// <remarks>O parâmetro do tipo <see cref="PatrimonioInfo"></see> tem as propriedades Num_Pat,Empresa_Pat,Obra_Pat,NumProc_Pat,CodIns_Pat,CodPat_Pat,DataAquis_Pat,PrecoLoc_Pat,CodDeprec_Pat,TempoMinLoc_Pat,Status_Pat,Anexos_Pat,UsrFurt_Pat,DataCadFurt_Pat,ObsFurt_Pat,CodMarca_Pat,CapDep_Pat,DataVenda_Pat,DataDescarte_Pat,UsrVenda_Pat,UsrDescarte_Pat,CodLocArm_Pat,Complemento_Pat,CodEstCons_Pat,ValPrecoUnit_Pat,CapFinal_Pat,IndUtilizacaoBem_pat,PrecoLocImprodutivo_Pat,NumVen_Pat,ValorVen_Pat,DataAlt_Pat,UsrAlt_Pat,AprovDesap_Pat,DataAprov_Pat,UsrAprov_Pat,Peso_Pat,Altura_Pat,Largura_Pat,Depreciar_Pat,NumMscPlc_Pat,AnoPlc_Pat,ContaPlc_Pat,ItemEssencial_pat.</remarks>
 #Enable Warning BC42301 ' Comentário XML não processado. Sintaxe de comentário XML inválida. Um nome de elemento XML é obrigatório.
-  Public Sub AddNew(ByVal objPatrimonioInfo As PatrimonioInfo)
+  Public Overloads Sub AddNew(ByVal objPatrimonioInfo As PatrimonioInfo)
     Try
       ValidaDados(objPatrimonioInfo)
       ' With rows already loaded, the record is first looked up by its key. A matching row is

@@ -5,7 +5,7 @@ Partial Public MustInherit Class _PendenciaFinanceiraHCM
     ''' Copies one record into the loaded rows, either as a new row or over the row with the same
     ''' key. The change stays in the loaded set; nothing here writes it to the database.
     ''' </summary>
-    Public Sub AddNew(ByVal objPendenciaFinanceiraHCMInfo As PendenciaFinanceiraHCMInfo)
+    Public Overloads Sub AddNew(ByVal objPendenciaFinanceiraHCMInfo As PendenciaFinanceiraHCMInfo)
         Try
             ' ValidaDados runs before any lookup or AddNew. If it throws, the current row and
             ' cursor position are left as they were.

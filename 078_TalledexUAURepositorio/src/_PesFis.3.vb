@@ -10,7 +10,7 @@ Partial Public MustInherit Class _PesFis
     '############################################################################
     ' AddNew
     '############################################################################
-    Public Sub AddNew(ByVal objPesFisInfo As PesFisInfo)
+    Public Overloads Sub AddNew(ByVal objPesFisInfo As PesFisInfo)
         ' Copies every field of the data object into the current row of the loaded record set,
         ' validating first so that nothing is written when ValidaDados throws.
         Try

@@ -12,7 +12,9 @@ Partial Public MustInherit Class _PixTransacaoCob
     Partial Public Class JoinClause
 
         Partial Public Class TearOffJoinParameter
+#If False Then
             Private _clause As Global.Talledex.UAU.DAL.JoinParameter
+#End If
 
 
             Public ReadOnly Property DataCalculo_Ptc() As Talledex.UAU.DAL.JoinCondition

@@ -10,7 +10,7 @@ Partial Public MustInherit Class _PlanilhaGe
     ''' row stays current and its fields are overwritten. Otherwise MyBase.AddNew makes a fresh row.
     ''' Calling it twice with one key gives one row, not two.
     ''' </summary>
-    Public Sub AddNew(ByVal objPlanilhaGeInfo As PlanilhaGeInfo)
+    Public Overloads Sub AddNew(ByVal objPlanilhaGeInfo As PlanilhaGeInfo)
         Try
             ' If ValidaDados throws, no row has been searched for or added yet.
             ValidaDados(objPlanilhaGeInfo)

@@ -7,7 +7,7 @@ Partial Public MustInherit Class _PropostaParcela
     Inherits SqlClientEntity
 
 #Region "Inserção, Remoção e Atualização"
-    Public Sub AddNew(ByVal objPropostaParcelaInfo As PropostaParcelaInfo)
+    Public Overloads Sub AddNew(ByVal objPropostaParcelaInfo As PropostaParcelaInfo)
         Try
             ' Validation runs before any lookup or AddNew, so a failing check leaves the cursor
             ' where it was.

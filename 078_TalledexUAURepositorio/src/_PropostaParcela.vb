@@ -13,6 +13,7 @@ Imports UAUADODB
 Partial Public MustInherit Class _PropostaParcela
 	Inherits SqlClientEntity
 
+#If False Then
 	''' <summary>
 	''' These are the per-column field slots passed to GetField together with each column's
 	''' name.
@@ -21,6 +22,7 @@ Partial Public MustInherit Class _PropostaParcela
 	Private _whereClause As WhereClause = Nothing
 	Private _aggregateClause As AggregateClause = Nothing
 	Private _joins As JoinsProxy = Nothing
+#End If
 	Private _columnNamesCOM As PropostaParcelaColumnNames
     
 #Region " Constructors "

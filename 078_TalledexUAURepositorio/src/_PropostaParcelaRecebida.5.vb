@@ -9,7 +9,7 @@ Partial Public MustInherit Class _PropostaParcelaRecebida
     ''' Loads the info object into the local recordset. It updates the loaded row with the same key
     ''' when there is one and otherwise appends a new row.
     ''' </summary>
-    Public Sub AddNew(ByVal objPropostaParcelaRecebidaInfo As PropostaParcelaRecebidaInfo)
+    Public Overloads Sub AddNew(ByVal objPropostaParcelaRecebidaInfo As PropostaParcelaRecebidaInfo)
         Try
             ' Validation runs before the recordset is touched. If ValidaDados throws, no row has
             ' been appended and FindByPrimaryKey has not moved the position.

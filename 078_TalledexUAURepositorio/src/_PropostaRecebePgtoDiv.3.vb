@@ -417,7 +417,7 @@ Partial Public MustInherit Class _PropostaRecebePgtoDiv
     ''' Validation runs before any row is touched, so a missing caption leaves the loaded set
     ''' unchanged.
     ''' </summary>
-    Public Sub AddNew(ByVal objPropostaRecebePgtoDivInfo As PropostaRecebePgtoDivInfo)
+    Public Overloads Sub AddNew(ByVal objPropostaRecebePgtoDivInfo As PropostaRecebePgtoDivInfo)
         Try
             ValidaDados(objPropostaRecebePgtoDivInfo)
 

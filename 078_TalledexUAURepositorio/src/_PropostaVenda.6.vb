@@ -11,7 +11,7 @@ Partial Public MustInherit Class _PropostaVenda
 	''' Fills the current record from the info object. It either reuses the loaded row with the same
 	''' key or adds a new one. Nothing is written to the database here.
 	''' </summary>
-	Public Sub AddNew(ByVal objPropostaVendaInfo As PropostaVendaInfo)
+	Public Overloads Sub AddNew(ByVal objPropostaVendaInfo As PropostaVendaInfo)
 		Try
 
 			' Validation runs before any row is added or changed. A rejected proposal therefore

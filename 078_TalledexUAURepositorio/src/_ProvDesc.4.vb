@@ -190,7 +190,7 @@ Partial Public MustInherit Class _ProvDesc
         End Try
     End Sub
 
-    Public Sub AddNew(ByVal objProvDescInfo As ProvDescInfo)
+    Public Overloads Sub AddNew(ByVal objProvDescInfo As ProvDescInfo)
         Try
             ' Validation runs first, so invalid data raises before any row is added or changed.
             Call ValidaDados(objProvDescInfo)

@@ -46,7 +46,7 @@ Partial Public Class _ProvDescDTer
     ''' values are overwritten. Otherwise a new row is added. With no rows loaded, the lookup is
     ''' skipped.
     ''' </summary>
-    Public Sub AddNew(ByVal objProvDescDTerInfo As ProvDescDTerInfo)
+    Public Overloads Sub AddNew(ByVal objProvDescDTerInfo As ProvDescDTerInfo)
         Try
             ValidaDados(objProvDescDTerInfo)
 

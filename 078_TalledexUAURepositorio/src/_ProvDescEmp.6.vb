@@ -3,7 +3,9 @@ Imports System.Runtime.InteropServices
 Partial Public MustInherit Class _ProvDescEmp
 	Inherits Talledex.UAU.DAL.SqlClientEntity
 
+#If False Then
 	<ComVisible(False)> _
+#End If
 	Partial Public Class Parameters
 
            ''' <summary>

@@ -11,6 +11,7 @@ Imports System.Text
 Partial Public MustInherit Class _Provisionamento
     Inherits SqlClientEntity
 
+#If False Then
     ''' <summary>
     ''' Num_Prov is the table's identity primary key; all other columns are written through the
     ''' parameters built in CreateParameters.
@@ -18,6 +19,7 @@ Partial Public MustInherit Class _Provisionamento
     Private fields As MyFields
     Private _whereClause As WhereClause
     Private _aggregateClause As AggregateClause
+#End If
 
     ''' <summary>
     ''' Each s_ property exposes a column as text: a null column reads as an empty string, and an
@@ -570,7 +572,9 @@ Partial Public MustInherit Class _Provisionamento
         End Get
     End Property
 
+#If False Then
     Private _joins As JoinsProxy
+#End If
     #End Region	
 
 #Region " Validação na camada de Negócio "

@@ -10,7 +10,7 @@ Partial Public MustInherit Class _Provisionamento
     ''' Validates the record by Num_Prov and deletes it through the base class. If the loaded
     ''' view has rows, it then also removes the row with the same Num_Prov from that view.
     ''' </summary>
-    Public Sub Delete(ByVal objProvisionamentoInfo As ProvisionamentoInfo)
+    Public Overloads Sub Delete(ByVal objProvisionamentoInfo As ProvisionamentoInfo)
         Dim obj As New Provisionamento
         Try
             ' ValidaDELETE runs before anything else, so an exception from it stops the method

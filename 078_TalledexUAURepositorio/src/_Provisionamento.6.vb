@@ -117,10 +117,12 @@ Inherits SqlClientEntity
 			End Property
 
 
+#If False Then
 			''' <summary>
 			''' The properties reach the owning entity's Query through this field.
 			''' </summary>
 			Private _clause as AggregateClause
+#End If
 		End Class
 		#End Region	
 
@@ -749,11 +751,13 @@ Inherits SqlClientEntity
 			End Property
 
 
+#If False Then
 			''' <summary>
 			''' This is the JoinParameter supplied at construction. Every property reads and
 			''' adds to its JoinConditions.
 			''' </summary>
 			Private _clause as JoinParameter
+#End If
 		End Class
 		#End Region	
 

@@ -11,6 +11,7 @@ Partial Public MustInherit Class _ReceberRecebidaParcelas
 
 #Region "TearOff's"
         Partial Public Class TearOffJoinParameter
+#If False Then
             ''' <summary>
             ''' Every property below reads and writes this JoinParameter, so it must be assigned
             ''' before the first property is read. While it is Nothing, any property read throws
@@ -19,6 +20,7 @@ Partial Public MustInherit Class _ReceberRecebidaParcelas
             ''' sees one shared set.
             ''' </summary>
             Private _clause As JoinParameter
+#End If
 
             ''' <summary>
             ''' Returns the join condition for ComoParc_Prc, creating it on the first read.

@@ -5,7 +5,7 @@ Partial Public MustInherit Class _ReceberRecebidaParcelas
 	''' <summary>
 	''' Adds a new record, or fills the existing record with the same primary key.
 	''' </summary>
-	Public Sub AddNew(ByVal objReceberRecebidaParcelasInfo As ReceberRecebidaParcelasInfo)
+	Public Overloads Sub AddNew(ByVal objReceberRecebidaParcelasInfo As ReceberRecebidaParcelasInfo)
 		' Only one row is touched per call: either the row matching the Info's key or a newly
 		' added one.
 		Try

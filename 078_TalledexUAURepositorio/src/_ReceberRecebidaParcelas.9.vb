@@ -595,7 +595,9 @@ Partial Public MustInherit Class _ReceberRecebidaParcelas
 
 #End Region
 
+#If False Then
     <ComVisible(False)> _
+#End If
     Partial Public Class Parameters
 
 #Region "Parameters"

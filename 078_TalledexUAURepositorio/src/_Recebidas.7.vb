@@ -18,7 +18,7 @@ Partial Public MustInherit Class _Recebidas
   ''' already has that key, it becomes current and is overwritten, so this call also works as an
   ''' update of the in-memory set.
   ''' </summary>
-  Public Sub AddNew(ByVal objRecebidasInfo As RecebidasInfo)
+  Public Overloads Sub AddNew(ByVal objRecebidasInfo As RecebidasInfo)
 
     Try
       '#Validações

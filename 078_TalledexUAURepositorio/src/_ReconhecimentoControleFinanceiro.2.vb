@@ -63,7 +63,7 @@ Partial Public MustInherit Class _ReconhecimentoControleFinanceiro
 	''' When found, the assignments below overwrite that row instead of adding a duplicate. With
 	''' nothing loaded, a new row is always added.
 	''' </summary>
-	Public Sub AddNew(ByVal objReconhecimentoControleFinanceiroInfo As ReconhecimentoControleFinanceiroInfo)
+	Public Overloads Sub AddNew(ByVal objReconhecimentoControleFinanceiroInfo As ReconhecimentoControleFinanceiroInfo)
 		Try
 			ValidaDados(objReconhecimentoControleFinanceiroInfo)
 			If Not MyBase.RowCount = 0 Then

@@ -4,6 +4,7 @@ Partial Public MustInherit Class _Rescisao
 	Inherits SqlClientEntity
 
 	#Region "Atributos"
+#If False Then
 		''' <summary>
 		''' Each property holds one column of the current row. NumCapRH_Res with Num_Res is the key
 		''' that findByPrimaryKey looks up, as the Delete path shows by filling only those two
@@ -125,6 +126,7 @@ Partial Public MustInherit Class _Rescisao
 		Public Overridable Property BaseBrutaIRRFDecterc_Res As Double
 		Public Overridable Property VlrDedIRRFPensaoDecterc_Res As Double
         Public Overridable Property VlrDedIRRFDependente_Res As Double
+#End If
 #End Region
 
 #Region "Métodos de acesso a dados"
@@ -134,7 +136,7 @@ Partial Public MustInherit Class _Rescisao
 		''' that row is overwritten in place. Otherwise a new row is appended. Nothing is written to
 		''' the database here.
 		''' </summary>
-		Public Sub AddNew(objRescisaoInfo As RescisaoInfo)
+		Public Overloads Sub AddNew(objRescisaoInfo As RescisaoInfo)
 
 		Try
 			' Validation runs before any row is added or changed, so when ValidaDados throws, the

@@ -346,9 +346,13 @@ Partial Public MustInherit Class _Rescisao
     '''<summary>
     '''Summary description for RescisaoColumnNames.
     '''</summary>
+#If False Then
     <System.Runtime.InteropServices.ClassInterface(System.Runtime.InteropServices.ClassInterfaceType.None),  _
      Microsoft.VisualBasic.ComClass()>  _
     Partial Public Class RescisaoColumnNames
+#Else
+    <Microsoft.VisualBasic.ComClass()> Partial Public Class RescisaoColumnNames
+#End If
         
         'NOTE: The following procedure is required by the COM Class Designer
         'It can be modified using the COM Class Designer.  Do not modify it

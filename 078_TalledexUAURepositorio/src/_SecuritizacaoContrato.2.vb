@@ -318,7 +318,7 @@ Partial Public MustInherit Class _SecuritizacaoContrato
 	''' the same key is already loaded, that row is overwritten in place; otherwise a new row is
 	''' added.
 	''' </summary>
-	Public Sub AddNew(ByVal objSecuritizacaoContratoInfo As SecuritizacaoContratoInfo)
+	Public Overloads Sub AddNew(ByVal objSecuritizacaoContratoInfo As SecuritizacaoContratoInfo)
 
 		Try
 

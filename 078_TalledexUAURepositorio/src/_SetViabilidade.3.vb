@@ -300,7 +300,7 @@ Partial Public MustInherit Class _SetViabilidade
     ''' key is not found. Otherwise the assignments below overwrite the row the lookup leaves
     ''' current.
     ''' </summary>
-    Public Sub AddNew(ByVal objSetViabilidadeInfo As SetViabilidadeInfo)
+    Public Overloads Sub AddNew(ByVal objSetViabilidadeInfo As SetViabilidadeInfo)
         Try
             ValidaDados(objSetViabilidadeInfo)
             ' With no rows loaded there is nothing to search, so a new row is added straight away.

@@ -9,7 +9,9 @@ Partial Public MustInherit Class _Sindicato
 
 #Region " Parameters "
 
+#If False Then
     <ComVisible(False)>
+#End If
     Partial Public Class Parameters
         ''' <summary>
         ''' Each property builds a named command parameter. The getter calls the factory on

@@ -125,7 +125,7 @@ Partial Class _TabNCM
        End Sub
 
 
-       Public Sub AddNew(ByVal objTabNCMInfo As TabNCMInfo)
+       Public Overloads Sub AddNew(ByVal objTabNCMInfo As TabNCMInfo)
            Try
                ValidaDados(objTabNCMInfo)
 

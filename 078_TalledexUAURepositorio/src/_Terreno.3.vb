@@ -39,7 +39,7 @@ Partial Public MustInherit Class _Terreno
     ''' loaded, that row is overwritten; otherwise a new row is appended. Validation runs first, so
     ''' invalid data never touches the recordset.
     ''' </summary>
-    Public Sub AddNew(ByVal objTerrenoInfo As Talledex.UAU.Repositorio.TerrenoInfo)
+    Public Overloads Sub AddNew(ByVal objTerrenoInfo As Talledex.UAU.Repositorio.TerrenoInfo)
         Try
             ValidaDados(objTerrenoInfo)
 

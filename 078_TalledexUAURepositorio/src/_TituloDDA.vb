@@ -2373,6 +2373,7 @@ End Class
 
 
 #Region "TituloDDAInfo"
+#If False Then
 ''' <summary>
 ''' Auxiliar wrapper to TituloDDA
 ''' </summary>
@@ -2847,5 +2848,6 @@ Public Class TituloDDAInfo
     End Function
 
 End Class
+#End If
 
 #End Region

@@ -10,7 +10,7 @@ Partial Public MustInherit Class _UnidadeDetalhe
 
 #Region "[ AddNew ]"
 
-    Public Sub AddNew(ByVal objUnidadeDetalheInfo As UnidadeDetalheInfo)
+    Public Overloads Sub AddNew(ByVal objUnidadeDetalheInfo As UnidadeDetalheInfo)
 
         Try
 

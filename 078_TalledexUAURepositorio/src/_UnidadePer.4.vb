@@ -200,7 +200,7 @@ Partial Public MustInherit Class _UnidadePer
     ''' product is already loaded, that row is overwritten instead of adding a duplicate;
     ''' otherwise a new row is appended.
     ''' </summary>
-    Public Sub AddNew(ByVal objUnidadePerInfo As UnidadePerInfo)
+    Public Overloads Sub AddNew(ByVal objUnidadePerInfo As UnidadePerInfo)
         Try
             Call ValidaDados(objUnidadePerInfo)
             ' With no rows loaded there is nothing to search, so the lookup is skipped and a

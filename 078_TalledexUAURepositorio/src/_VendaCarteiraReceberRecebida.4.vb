@@ -8,7 +8,7 @@ Partial Public MustInherit Class _VendaCarteiraReceberRecebida
     Inherits SqlClientEntity
 #Region "Metodos Genericos"
 
-    Public Sub AddNew(ByVal objVendaCarteiraReceberRecebidaInfo As VendaCarteiraReceberRecebidaInfo)
+    Public Overloads Sub AddNew(ByVal objVendaCarteiraReceberRecebidaInfo As VendaCarteiraReceberRecebidaInfo)
         Try
 
             ' Validation runs before any row is added or positioned, so if ValidaDados throws,

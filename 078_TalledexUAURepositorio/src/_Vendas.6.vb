@@ -5,7 +5,7 @@ Partial Public MustInherit Class _Vendas
 
 #Region "Adds"
 
-    Public Sub AddNew(ByVal objVendasInfo As VendasInfo)
+    Public Overloads Sub AddNew(ByVal objVendasInfo As VendasInfo)
         Try
 
 

@@ -41,7 +41,7 @@ Private Sub ValidaDadosNotNull(objVendasConfigRecebiveisInfo As VendasConfigRece
    ''' <summary>
 ''' Insere um novo registro no banco
 ''' </summary>
-Public Sub AddNew(objVendasConfigRecebiveisInfo As VendasConfigRecebiveisInfo)
+Public Overloads Sub AddNew(objVendasConfigRecebiveisInfo As VendasConfigRecebiveisInfo)
 	Try
 		ValidaDados(objVendasConfigRecebiveisInfo)
 		

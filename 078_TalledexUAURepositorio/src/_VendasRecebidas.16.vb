@@ -598,6 +598,7 @@ Partial Public MustInherit Class _VendasRecebidas
 				End Get
 			End Property
 
+#If False Then
 			''' <summary>
 			''' Every getter dereferences _clause, then its entity and that entity's Query. So this
 			''' field must refer to an AggregateClause with an entity before any property above is
@@ -605,6 +606,7 @@ Partial Public MustInherit Class _VendasRecebidas
 			''' is registered.
 			''' </summary>
 			Private _clause as AggregateClause
+#End If
 		End Class
 		#End If
 		#End Region

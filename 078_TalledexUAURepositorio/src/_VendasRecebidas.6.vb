@@ -6,7 +6,7 @@ Partial Public MustInherit Class _VendasRecebidas
    ''' the same key when there is one and adds a row otherwise. Columns that are null in the
    ''' source stay null in the target.
    ''' </summary>
-   Public Sub AddNew(ByVal objVendasRecebidasInfo As VendasRecebidasInfo)
+   Public Overloads Sub AddNew(ByVal objVendasRecebidasInfo As VendasRecebidasInfo)
       Try
          ' Validation runs before the current row is moved or added, so rejected data leaves
          ' the loaded rows untouched.

@@ -64,7 +64,7 @@ Partial Class _VinculoNotaVendaParcela
     ''' Edits the loaded rows only; nothing is written to the database here. Num_vnvp is never
     ''' copied from the info, so the key of a new row comes from the identity.
     ''' </summary>
-    Public Sub AddNew(ByVal objVinculoNotaVendaParcelaInfo As VinculoNotaVendaParcelaInfo)
+    Public Overloads Sub AddNew(ByVal objVinculoNotaVendaParcelaInfo As VinculoNotaVendaParcelaInfo)
         Try
             ValidaDados(objVinculoNotaVendaParcelaInfo)
             ' RowCount converts to Boolean, so any loaded row triggers the lookup. When the lookup

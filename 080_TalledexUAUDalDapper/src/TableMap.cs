@@ -53,14 +53,14 @@ namespace Talledex.UAU.Dal.Dapper
 
             // SQL Server allows a single identity column, so [Key] means identity only where it
             // stands alone; several [Key] properties are a composite key supplied by the caller.
-            var identityCount = properties.Count(p => p.IsDefined(typeof(KeyAttribute), true));
+            var identityCount = properties.Count(p => IsMarked(type, p, typeof(KeyAttribute)));
 
             this.Columns = properties.Select(p =>
             {
                 KeyType? keyType = null;
-                if (p.IsDefined(typeof(ExplicitKeyAttribute), true))
+                if (IsMarked(type, p, typeof(ExplicitKeyAttribute)))
                     keyType = Enums.KeyType.Explicit;
-                else if (p.IsDefined(typeof(KeyAttribute), true))
+                else if (IsMarked(type, p, typeof(KeyAttribute)))
                     keyType = identityCount == 1 ? Enums.KeyType.Identity : Enums.KeyType.Explicit;
                 return new ColumnMap(p, keyType);
             }).ToArray();
@@ -122,6 +122,21 @@ namespace Talledex.UAU.Dal.Dapper
                     result.Add(p);
             }
             return result;
+        }
+
+        /// <summary>
+        /// The property carries the attribute, or, on a class, the property of the same name of one
+        /// of the data interfaces it implements does (the entities of 074 mark their keys there).
+        /// </summary>
+        private static bool IsMarked(Type type, PropertyInfo property, Type attribute)
+        {
+            if (property.IsDefined(attribute, true))
+                return true;
+            if (type.IsInterface)
+                return false;
+            return type.GetInterfaces()
+                .SelectMany(i => i.GetProperties(BindingFlags.Public | BindingFlags.Instance))
+                .Any(p => p.Name == property.Name && p.IsDefined(attribute, true));
         }
 
         internal static bool IsColumnType(Type type)

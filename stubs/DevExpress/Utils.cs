@@ -123,6 +123,7 @@ namespace DevExpress.LookAndFeel
     {
         public LookAndFeelStyle Style { get; set; }
         public Color SkinMaskColor { get; set; }
+        public Color SkinMaskColor2 { get; set; }
         public string SkinName { get; set; }
         public bool UseDefaultLookAndFeel { get; set; } = true;
         public bool UseWindowsXPTheme { get; set; }

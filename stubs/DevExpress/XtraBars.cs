@@ -43,6 +43,8 @@ namespace DevExpress.XtraBars
         public SuperToolTip SuperTip { get; set; }
         public BarItemPaintStyle PaintStyle { get; set; }
         public bool Enabled { get; set; } = true;
+        public int ImageIndex { get; set; } = -1;
+        public BarItemAppearances ItemAppearance { get; } = new BarItemAppearances();
 
         public void PerformClick()
         {
@@ -52,6 +54,14 @@ namespace DevExpress.XtraBars
     }
 
     public class BarButtonItem : BarItem { }
+
+    public class BarItemAppearances
+    {
+        public AppearanceObject Normal { get; } = new AppearanceObject();
+        public AppearanceObject Hovered { get; } = new AppearanceObject();
+        public AppearanceObject Pressed { get; } = new AppearanceObject();
+        public AppearanceObject Disabled { get; } = new AppearanceObject();
+    }
 
     public class BarCheckItem : BarItem
     {
@@ -109,7 +119,7 @@ namespace DevExpress.XtraBars
         public int DockCol { get; set; }
         public int DockRow { get; set; }
         public BarDockStyle DockStyle { get; set; }
-        public Point Offset { get; set; }
+        public int Offset { get; set; }
         public bool Visible { get; set; } = true;
         public BarOptions OptionsBar { get; } = new BarOptions();
         public LinksInfo LinksPersistInfo { get; } = new LinksInfo();

@@ -121,8 +121,17 @@ namespace DevExpress.XtraCharts
         public PrintSizeMode SizeMode { get; set; }
     }
 
+    public class ChartTitle
+    {
+        public string Text { get; set; }
+        public Font Font { get; set; }
+    }
+
+    public class ChartTitleCollection : List<ChartTitle> { }
+
     public class ChartControl : Control, ISupportInitialize
     {
+        public ChartTitleCollection Titles { get; } = new ChartTitleCollection();
         public Diagram Diagram { get; set; } = new XYDiagram();
         public SeriesCollection Series { get; } = new SeriesCollection();
         public SeriesTemplate SeriesTemplate { get; } = new SeriesTemplate();

@@ -15,6 +15,18 @@ namespace DevExpress.XtraEditors
     public class ProgressBarControl : ProgressBar
     {
         public Repository.RepositoryItemProgressBar Properties { get; } = new Repository.RepositoryItemProgressBar();
+
+        // The position, kept within the Minimum and Maximum of Properties.
+        public object EditValue
+        {
+            get => Value;
+            set
+            {
+                Minimum = Properties.Minimum;
+                Maximum = Properties.Maximum;
+                Value = Math.Max(Minimum, Math.Min(Maximum, Convert.ToInt32(value ?? 0)));
+            }
+        }
     }
 
     // Holds the text it is given; drawing a bar code is left to the caller's own code.
@@ -23,6 +35,14 @@ namespace DevExpress.XtraEditors
         public DevExpress.XtraPrinting.BarCode.BarCodeGeneratorBase Symbology { get; set; }
         public bool ShowText { get; set; } = true;
         public bool AutoModule { get; set; }
+        public Controls.BorderStyles BorderStyle { get; set; }
+
+        public Image ExportToImage(System.Drawing.Imaging.ImageFormat format, int dpi)
+        {
+            var bmp = (Bitmap)ExportToImage();
+            bmp.SetResolution(dpi, dpi);
+            return bmp;
+        }
 
         public Image ExportToImage()
         {
@@ -49,6 +69,18 @@ namespace DevExpress.XtraEditors.Controls
     {
         public EditorButton() { }
         public EditorButton(ButtonPredefines kind) { Kind = kind; }
+        public EditorButton(ButtonPredefines kind, string caption, int width, bool enabled, bool visible, bool isLeft,
+            EditorButtonImageOptions imageOptions, DevExpress.Utils.KeyShortcut shortcut, string toolTip)
+        {
+            Kind = kind; Caption = caption; Width = width; Enabled = enabled; Visible = visible; IsLeft = isLeft;
+            if (imageOptions != null) ImageOptions.Image = imageOptions.Image;
+            Shortcut = shortcut; ToolTip = toolTip;
+        }
+        public int Width { get; set; } = -1;
+        public bool Enabled { get; set; } = true;
+        public bool IsLeft { get; set; }
+        public DevExpress.Utils.KeyShortcut Shortcut { get; set; }
+        public string ToolTip { get; set; }
         public ButtonPredefines Kind { get; set; }
         public string Caption { get; set; }
         public bool Visible { get; set; } = true;
@@ -72,6 +104,7 @@ namespace DevExpress.XtraEditors.Repository
         public bool ReadOnly { get; set; }
         public AppearanceObject Appearance { get; } = new AppearanceObject();
         public BorderStyles BorderStyle { get; set; }
+        public DevExpress.LookAndFeel.UserLookAndFeel LookAndFeel { get; } = new DevExpress.LookAndFeel.UserLookAndFeel();
 
         protected void OnClick(EventArgs e) => Click?.Invoke(this, e);
         protected void OnEditValueChanged(EventArgs e) => EditValueChanged?.Invoke(this, e);
@@ -87,6 +120,7 @@ namespace DevExpress.XtraEditors.Repository
     {
         public EditorButtonCollection Buttons { get; } = new EditorButtonCollection();
         public BorderStyles ButtonsStyle { get; set; }
+        public Image ContextImage { get; set; }
         public TextEditStyles TextEditStyle { get; set; }
     }
 
@@ -115,7 +149,6 @@ namespace DevExpress.XtraEditors.Repository
     public class RepositoryItemHyperLinkEdit : RepositoryItemButtonEdit
     {
         public string Caption { get; set; }
-        public Image ContextImage { get; set; }
         public EditorButtonImageOptions ContextImageOptions { get; } = new EditorButtonImageOptions();
     }
 
@@ -129,6 +162,8 @@ namespace DevExpress.XtraEditors.Repository
     {
         public ProgressViewStyle ProgressViewStyle { get; set; }
         public bool ShowTitle { get; set; }
+        public int Minimum { get; set; }
+        public int Maximum { get; set; } = 100;
         public int Step { get; set; } = 10;
     }
 

@@ -102,11 +102,12 @@ namespace DevExpress.XtraGrid.Columns
         public FixedStyle Fixed { get; set; }
         public ShowButtonModeEnum ShowButtonMode { get; set; }
         public DevExpress.Data.ColumnSortOrder SortOrder { get; set; }
+        // The field that shows the column on a layout view's cards.
+        public DevExpress.XtraGrid.Views.Layout.LayoutViewField LayoutViewField { get; set; }
     }
 
     public class LayoutViewColumn : GridColumn
     {
-        public DevExpress.XtraGrid.Views.Layout.LayoutViewField LayoutViewField { get; set; }
         public DevExpress.XtraGrid.Views.Layout.OptionsField OptionsField { get; } = new DevExpress.XtraGrid.Views.Layout.OptionsField();
     }
 
@@ -184,6 +185,13 @@ namespace DevExpress.XtraGrid.Views.Base
 
         public object GetRow(int rowHandle) => rowHandle >= 0 && rowHandle < RowCount ? Rows[rowHandle] : null;
         public object GetFocusedRow() => GetRow(FocusedRowHandle);
+        public DataRow GetDataRow(int rowHandle) => (GetRow(rowHandle) as DataRowView)?.Row;
+        public DataRow GetFocusedDataRow() => GetDataRow(FocusedRowHandle);
+        private readonly SortedSet<int> selectedRows = new SortedSet<int>();
+        public void SelectRow(int rowHandle) { if (rowHandle >= 0 && rowHandle < RowCount) selectedRows.Add(rowHandle); }
+        public void UnselectRow(int rowHandle) => selectedRows.Remove(rowHandle);
+        public void ClearSelection() => selectedRows.Clear();
+        public int[] GetSelectedRows() => new List<int>(selectedRows).ToArray();
 
         public object GetRowCellValue(int rowHandle, string fieldName)
         {
@@ -241,6 +249,7 @@ namespace DevExpress.XtraGrid.Views.Base
     {
         public int RowHandle { get; set; }
         public GridColumn Column { get; set; }
+        public object CellValue { get; set; }
         public HorzAlignment HorzAlignment { get; set; }
     }
 

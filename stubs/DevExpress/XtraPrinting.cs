@@ -110,7 +110,10 @@ namespace DevExpress.XtraPrinting.BarCode
     {
         public QRCodeCompactionMode CompactionMode { get; set; }
         public QRCodeErrorCorrectionLevel ErrorCorrectionLevel { get; set; }
+        public QRCodeVersion Version { get; set; }
     }
+
+    public enum QRCodeVersion { AutoVersion, Version1, Version2, Version3, Version4, Version5, Version6, Version7, Version8, Version9, Version10 }
 }
 
 namespace DevExpress.DataAccess.ObjectBinding

@@ -32,6 +32,9 @@ namespace DevExpress.XtraRichEdit
             TextChanged += (s, e) => ContentChanged?.Invoke(this, e);
         }
 
+        private DevExpress.XtraRichEdit.API.Native.Document document;
+        public DevExpress.XtraRichEdit.API.Native.Document Document => document ?? (document = new DevExpress.XtraRichEdit.API.Native.Document(this));
+
         public RichEditControlOptions Options { get; } = new RichEditControlOptions();
         public object MenuManager { get; set; }
 
@@ -46,6 +49,17 @@ namespace DevExpress.XtraRichEdit
             get => Text;
             set => Text = value;
         }
+
+        // The format follows the file's extension.
+        public void LoadDocument(string fileName)
+        {
+            string ext = Path.GetExtension(fileName).ToLowerInvariant();
+            LoadDocument(fileName, ext == ".rtf" ? DocumentFormat.Rtf : ext == ".docx" ? DocumentFormat.OpenXml : ext == ".doc" ? DocumentFormat.Doc : DocumentFormat.PlainText);
+        }
+
+        // Painting is not held back.
+        public void BeginUpdate() { }
+        public void EndUpdate() { }
 
         public void LoadDocument(string fileName, DocumentFormat format)
         {

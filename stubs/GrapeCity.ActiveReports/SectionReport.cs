@@ -34,6 +34,8 @@ namespace GrapeCity.ActiveReports
         public float PrintWidth { get; set; }
         public string ScriptLanguage { get; set; }
         public string Name { get; set; }
+        // Any value the caller hands the report for its own event code.
+        public object UserData { get; set; }
 
         public void BeginInit() { }
         public void EndInit() { }

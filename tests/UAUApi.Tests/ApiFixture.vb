@@ -4,36 +4,67 @@ Imports System.Net.Sockets
 Imports System.Threading
 
 ''' <summary>
-''' Starts the published UAUApi (out/UAUApi, made by build.sh) with the web host that stands in for
-''' xsp4 (stubs/WebHost) on 127.0.0.1 and a free port, as the README does, and stops it when the
-''' tests of the collection end.
+''' Starts UAUApi as start.sh does: the SQL Server stand-in with the product's schema, then the published
+''' site (out/UAUApi, made by build.sh) on the web host that stands in for xsp4, each on 127.0.0.1 and a
+''' free port (the site is served from a folder beside it whose Web.config names the stand-in's port), and
+''' stops both when the tests of the collection end.
 ''' </summary>
 Public Class ApiFixture
     Implements IDisposable
 
     Private ReadOnly servidor As Process
+    Private ReadOnly banco As Process
+    Private ReadOnly pasta As String
     Public ReadOnly Property Cliente As HttpClient
     Public ReadOnly Property Site As String
+    Public ReadOnly Property ConexaoBanco As String
 
     Public Sub New()
         Dim raiz = Path.GetDirectoryName(GetType(ApiFixture).Assembly.Location)
         While Not File.Exists(Path.Combine(raiz, "Backend.sln"))
             raiz = Path.GetDirectoryName(raiz.TrimEnd(Path.DirectorySeparatorChar))
         End While
-        Site = If(Environment.GetEnvironmentVariable("UAUAPI_SITE"), Path.Combine(raiz, "out", "UAUApi"))
+        Dim publicado = Path.Combine(raiz, "out", "UAUApi")
+        pasta = Path.Combine(Path.GetTempPath(), "uauapi-" & Guid.NewGuid().ToString("N"))
+        Site = Path.Combine(pasta, "UAUApi")
+        Directory.CreateDirectory(Site)
+
+        Dim portaBanco = PortaLivre()
+        Dim schema = Path.Combine(raiz, "078_TalledexUAURepositorio", "src", "Schema.sql")
+        banco = Iniciar(Path.Combine(raiz, "stubs", "SqlServerStandIn", "bin", "Release", "SqlServerStandIn.exe"),
+            $"--port {portaBanco} --schema ""{schema}"" --database ""{Path.Combine(pasta, "uau.db")}""")
+        Aguardar(portaBanco, "the SQL Server stand-in")
+        ConexaoBanco = $"Data Source=127.0.0.1,{portaBanco};Initial Catalog=UAU;User ID=usruau;Password=123;Encrypt=false;Pooling=false"
+
+        File.Copy(Path.Combine(publicado, "Global.asax"), Path.Combine(Site, "Global.asax"))
+        File.WriteAllText(Path.Combine(Site, "Web.config"),
+            File.ReadAllText(Path.Combine(publicado, "Web.config")).Replace("127.0.0.1,1433", $"127.0.0.1,{portaBanco}"))
+        Process.Start("ln", $"-s ""{Path.Combine(publicado, "bin")}"" ""{Path.Combine(Site, "bin")}""").WaitForExit()
+
+        Dim porta = PortaLivre()
+        servidor = Iniciar(Path.Combine(raiz, "stubs", "WebHost", "bin", "Release", "UauWebHost.exe"),
+            $"--address 127.0.0.1 --port {porta} --root ""{Site}""")
+        Cliente = New HttpClient() With {.BaseAddress = New Uri($"http://127.0.0.1:{porta}/"), .Timeout = TimeSpan.FromMinutes(2)}
+        Aguardar(porta, "the web host")
+    End Sub
+
+    Private Shared Function PortaLivre() As Integer
         Dim listener As New TcpListener(IPAddress.Loopback, 0)
         listener.Start()
         Dim porta = CType(listener.LocalEndpoint, IPEndPoint).Port
         listener.Stop()
+        Return porta
+    End Function
 
-        Dim host = Path.Combine(raiz, "stubs", "WebHost", "bin", "Release", "UauWebHost.exe")
-        Dim inicio As New ProcessStartInfo("mono", $"""{host}"" --address 127.0.0.1 --port {porta} --root ""{Site}""") With {
-            .UseShellExecute = False, .RedirectStandardOutput = True, .RedirectStandardError = True}
-        servidor = Process.Start(inicio)
-        servidor.BeginOutputReadLine()
-        servidor.BeginErrorReadLine()
+    Private Shared Function Iniciar(programa As String, argumentos As String) As Process
+        Dim processo = Process.Start(New ProcessStartInfo("mono", $"""{programa}"" {argumentos}") With {
+            .UseShellExecute = False, .RedirectStandardOutput = True, .RedirectStandardError = True})
+        processo.BeginOutputReadLine()
+        processo.BeginErrorReadLine()
+        Return processo
+    End Function
 
-        Cliente = New HttpClient() With {.BaseAddress = New Uri($"http://127.0.0.1:{porta}/"), .Timeout = TimeSpan.FromMinutes(2)}
+    Private Shared Sub Aguardar(porta As Integer, nome As String)
         Dim limite = DateTime.Now.AddSeconds(60)
         Do
             Try
@@ -41,7 +72,7 @@ Public Class ApiFixture
                     Exit Do
                 End Using
             Catch ex As SocketException
-                If DateTime.Now > limite Then Throw New TimeoutException("the web host did not start", ex)
+                If DateTime.Now > limite Then Throw New TimeoutException(nome & " did not start", ex)
                 Thread.Sleep(250)
             End Try
         Loop
@@ -49,8 +80,11 @@ Public Class ApiFixture
 
     Public Sub Dispose() Implements IDisposable.Dispose
         Cliente.Dispose()
-        If Not servidor.HasExited Then servidor.Kill()
-        servidor.WaitForExit(10000)
+        For Each processo In {servidor, banco}
+            If Not processo.HasExited Then processo.Kill()
+            processo.WaitForExit(10000)
+        Next
+        Directory.Delete(pasta, True)
     End Sub
 End Class
 

@@ -12,7 +12,7 @@ using Talledex.UAU.Helpers.Execucao;
 using Talledex.UAU.Helpers.Sistema;
 using Talledex.UAU.Injector.Clientes;
 using Talledex.UAU.Repositorio;
-using Talledex.UAU.Repositorio.Integracao;
+using static Talledex.UAU.Repositorio.Integracao;
 using Newtonsoft.Json;
 using System;
 using System.Collections;
@@ -22,6 +22,8 @@ using System.IO;
 using System.Linq;
 using System.ServiceModel;
 using Entidade = Talledex.UAU.Geral.AppService.Integracao.Armazenamento.Entidade;
+using ResultStatus = Talledex.UAU.Helpers.Execucao.StatusReturn;
+using ArquivoVinculado = Talledex.UAU.Geral.AppService.Arquivos.Entidades.ArquivoVinculado;
 
 namespace Talledex.UAU.Geral.AppService.Arquivos {
     public class ArquivosService : ServicesBase, IGerenciadorAnexosConfiguracao, IDisposable {
@@ -185,7 +187,7 @@ namespace Talledex.UAU.Geral.AppService.Arquivos {
                 // The identifier must resolve to a constant and key registered for anexos. Without
                 // them the file cannot be linked, so the method fails early before anything is
                 // written.
-                if (!servicosAnexos.GetValorConstanteEChavePorIdentificador(request.Identificador, ref strConstanteGeral, ref strValor))
+                if (!servicosAnexos.GetValorConstanteEChavePorIdentificador(request.Identificador, out strConstanteGeral, out strValor))
                     throw new Exception("Não foi localizado a chave de identificação deste anexo no uau. " +
                         "Se a chave foi informada corretamente, execute o assistente de atualização automática do UAU. " +
                         "Se essa operação já foi realizada, entre em contato com o suporte para maiores esclarecimentos.");
@@ -732,7 +734,7 @@ namespace Talledex.UAU.Geral.AppService.Arquivos {
         public bool ValidarPermissaoParaExclusao(out string mensagemRetorno) {
             string msgRetorno = string.Empty;
             // msgRetorno is returned to the caller whether permission is granted or refused.
-            if (!servicosAnexos.ValidarPermissoes(PermissaoAcesso.ExclusaoAnexo, ref msgRetorno)) {
+            if (!servicosAnexos.ValidarPermissoes(PermissaoAcesso.ExclusaoAnexo, out msgRetorno)) {
                 mensagemRetorno = msgRetorno;
                 return false;     
             }

@@ -108,11 +108,11 @@ namespace Talledex.UAU.Geral.AppService.Arquivos
                 itemCategoria,
                 constGeral,
                 chGeral,
-                TipoConfigGrid.PARA_NOME_ARQUIVOS);
+                TipoConfigGrid.NomeArquivos);
 
             // A non-OK status does not force false here; the returned bool is whatever Content the
             // service set.
-            if (dTRetorno.Status != System.Net.HttpStatusCode.OK)
+            if ((System.Net.HttpStatusCode)dTRetorno.Status != System.Net.HttpStatusCode.OK)
             {
                 mensagens = dTRetorno.GetMessages("\n");
             }
@@ -141,9 +141,9 @@ namespace Talledex.UAU.Geral.AppService.Arquivos
                 itemCategoria,
                 constGeral,
                 chGeral,
-                TipoConfigGrid.PARA_NOME_PASTAS);
+                TipoConfigGrid.NomePastas);
 
-            if (dTRetorno.Status != System.Net.HttpStatusCode.OK)
+            if ((System.Net.HttpStatusCode)dTRetorno.Status != System.Net.HttpStatusCode.OK)
             {
                 mensagens = dTRetorno.GetMessages("\n");
             }
@@ -170,7 +170,7 @@ namespace Talledex.UAU.Geral.AppService.Arquivos
                  itensPersonalizado,
                  itensConsulta,
                  itemCategoria,
-                 TipoConfigGrid.PARA_NOME_ARQUIVOS,
+                 TipoConfigGrid.NomeArquivos,
                  separador);
 
             // Only the two texts are kept; the rest of the built configuration is dropped.
@@ -196,7 +196,7 @@ namespace Talledex.UAU.Geral.AppService.Arquivos
                  itensPersonalizado,
                  itensConsulta,
                  itemCategoria,
-                 TipoConfigGrid.PARA_NOME_PASTAS,
+                 TipoConfigGrid.NomePastas,
                  separador);
 
             return new TagsExibicaoAnexos(dTConfig.TextoDescricaoUsuario, dTConfig.TextoPadraoBd);
@@ -277,7 +277,7 @@ namespace Talledex.UAU.Geral.AppService.Arquivos
                 valorAtual,
                 constGeral,
                 chGeral,
-                TipoConfigGrid.PARA_NOME_ARQUIVOS);
+                TipoConfigGrid.NomeArquivos);
 
             return this.ConverterIDTOConfiguracaoGridAnexos<T>(dTConfiguracoesGrid);
         }
@@ -289,7 +289,7 @@ namespace Talledex.UAU.Geral.AppService.Arquivos
                 valorAtual,
                 constGeral,
                 chGeral,
-                TipoConfigGrid.PARA_NOME_PASTAS);
+                TipoConfigGrid.NomePastas);
 
             return this.ConverterIDTOConfiguracaoGridAnexos<T>(dTConfiguracoesGrid);
         }
@@ -483,7 +483,7 @@ namespace Talledex.UAU.Geral.AppService.Arquivos
                     dados);
                 // A query counts as valid only if it returns OK with at least one column; zero
                 // rows still pass.
-                instanciaRetorno.Valido = dTResultConsulta.Status == System.Net.HttpStatusCode.OK && dTResultConsulta.Content.Columns.Count > 0;
+                instanciaRetorno.Valido = (System.Net.HttpStatusCode)dTResultConsulta.Status == System.Net.HttpStatusCode.OK && dTResultConsulta.Content.Columns.Count > 0;
             }
 
             return instanciaRetorno;

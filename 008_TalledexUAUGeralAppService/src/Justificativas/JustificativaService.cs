@@ -1,6 +1,6 @@
 namespace Talledex.UAU.Geral.AppService.Justificativas
 {
-    using AppService.Core.AppInicialize;
+    using Talledex.UAU.AppService.Core.AppInicialize;
     using Talledex.UAU.Dal.Interfaces.Dto;
     using Talledex.UAU.Geral.AppService.Justificativas.Interfaces;
     using Talledex.UAU.Injector.Clientes;

@@ -1,7 +1,7 @@
 namespace Talledex.UAU.Geral.AppService.ListaEventos
 {
     using System.Collections.Generic;
-    using AppService.Core.AppInicialize;
+    using Talledex.UAU.AppService.Core.AppInicialize;
     using Comp;
     using Repositorio;
     using Geral.AppService.ListaEventos.Interfaces;

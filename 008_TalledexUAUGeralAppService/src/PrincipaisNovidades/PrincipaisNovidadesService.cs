@@ -1,6 +1,6 @@
 namespace Talledex.UAU.Geral.AppService.PrincipaisNovidades
 {
-    using AppService.Core.AppInicialize;
+    using Talledex.UAU.AppService.Core.AppInicialize;
     using Comp;
     using Geral.AppService.PrincipaisNovidades.Interafaces;
     using Injector.Clientes;

@@ -1,6 +1,6 @@
 namespace Talledex.UAU.Geral.AppService.UauAPIs
 {
-    using AppService.Core.Helpers;
+    using Talledex.UAU.AppService.Core.Helpers;
     using System;
     using Seguranca.Interfaces.UauAPIs;
     using Injector.Clientes;

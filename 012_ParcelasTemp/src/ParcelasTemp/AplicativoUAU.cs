@@ -153,7 +153,7 @@ namespace ParcelasTemp
         public double ValidaErros(object intErro, string strOrigem, ref ADODB.Recordset rsTab)
         {
             // Atribui o gerador de exceções.
-            if (((dynamic)intErro).number.ToString() == Talledex.UAU.Comp.EnumErrosUAU.erCompVALIDACAO.ToString())
+            if (((dynamic)intErro).number.ToString() == Talledex.UAU.Comp.EnumErrosUAU.ValidacaoUAU.ToString())
             {
                 if (ErrosValue == null)
                     ErrosValue = new Talledex.UAU.Comp.ExceptionValidacaoUAU(((dynamic)intErro).Description);

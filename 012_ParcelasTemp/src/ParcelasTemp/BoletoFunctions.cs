@@ -11,7 +11,7 @@ namespace ParcelasTemp
     /// confirmations follow OpcaoConfirmar, and event messages are kept for later reading through
     /// Eventos.
     /// </summary>
-    public class BoletoFunctions : IBoletoUAU, _IBoletoUAU
+    public partial class BoletoFunctions : IBoletoUAU, _IBoletoUAU
     {
         private bool ExisteEventoValue;
 

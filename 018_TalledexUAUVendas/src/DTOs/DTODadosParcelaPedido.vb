@@ -26,5 +26,19 @@ Partial Public Class DTODadosParcelaPedido
 
     Property DataJuro As String
 
+    ''' <summary>
+    ''' Orders the installments of an order by company, work, sale, general number, number and type.
+    ''' </summary>
+    Public Function CompareTo(ByVal obj As Object) As Integer Implements IComparable.CompareTo
+        Dim outra As DTODadosParcelaPedido = CType(obj, DTODadosParcelaPedido)
+        Dim resultado As Integer = Me.Empresa.CompareTo(outra.Empresa)
+        If resultado = 0 Then resultado = String.Compare(Me.Obra, outra.Obra, StringComparison.Ordinal)
+        If resultado = 0 Then resultado = Me.NumeroDaVenda.CompareTo(outra.NumeroDaVenda)
+        If resultado = 0 Then resultado = Me.NumeroDaParcelaGeral.CompareTo(outra.NumeroDaParcelaGeral)
+        If resultado = 0 Then resultado = Me.NumeroDaParcela.CompareTo(outra.NumeroDaParcela)
+        If resultado = 0 Then resultado = String.Compare(Me.TipoDaParcela, outra.TipoDaParcela, StringComparison.Ordinal)
+        Return resultado
+    End Function
+
 End Class
 End Namespace

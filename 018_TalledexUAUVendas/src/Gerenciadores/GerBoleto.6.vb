@@ -11,11 +11,14 @@ Namespace Gerenciadores
 Partial Public Class GerBoleto
 
 #Region "Classes"
+    ' FaixaDeBoletosOffLine stands once, with the same three members, in GerBoleto.vb.
+#If False Then
     Public Class FaixaDeBoletosOffLine
         Public Property Banco As Short
         Public Property Inicio As Long
         Public Property Fim As Long
     End Class
+#End If
 #End Region
 #Region "Variaveis"
 

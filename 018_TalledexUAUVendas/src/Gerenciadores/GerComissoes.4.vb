@@ -82,7 +82,7 @@ Namespace Gerenciadores
                                         'Verifica a existência do tipo de parcela e numero da parcela ajustada no modelo de comissão no parcelamento do contrato
                                         'Caso não exista exibe a mensagem que na comissão existe o parcelamento de liberação referenciando um tipo de parcela e número de parcela, 
                                         'e esse tipo e numero de parcela devem existir no parcelamento do negociação
-                                        If Not dtoVenda.Parcelas.Exists(Function(p) p.TipoParcela = dParcelamentoComissao.TipoPar_cop And p.NumParcela = dParcelamentoComissao.NumParcelaVenda_cop) Then
+                                        If Not dtoVenda.Parcelas.Exists(Function(p) p.TipoParcela = dParcelamentoComissao.TipoPar_cop And p.NumeroParcela = dParcelamentoComissao.NumParcelaVenda_cop) Then
                                             Using parcelas As New Parcelas
                                                 parcelas.LoadByPrimaryKey(dParcelamentoComissao.TipoPar_cop)
                                                 strMensagem.Append(String.Format("Existe uma liberação de parcelamento de comissão condicionada para o tipo de parcela '{0} - {1}', ", dParcelamentoComissao.TipoPar_cop, parcelas.Descricao_par))

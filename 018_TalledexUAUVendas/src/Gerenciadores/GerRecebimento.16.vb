@@ -4,7 +4,10 @@ Imports System.Text
 
 Namespace Gerenciadores
 Partial Public Class GerRecebimento
+    ' _GerRecebimento is the interface that ComClass declared for the class in another version; a class can't inherit it.
+#If False Then
     Inherits GerRecebimento._GerRecebimento
+#End If
 
     ''' <summary>
     ''' Writes one receivable installment for a sale with status 0. When the installment has a

@@ -4,7 +4,10 @@ Imports Talledex.Services
 Imports System.Linq
 Imports Talledex.UAU.Repositorio
 Imports System.Data.SqlClient
+' UAUADODB is the namespace itself; an alias of the same name can't stand beside it.
+#If False Then
 Imports UAUADODB = UAUADODB
+#End If
 Imports Talledex.UAU.Vendas.DTOs.Recebimento
 
 Namespace Gerenciadores

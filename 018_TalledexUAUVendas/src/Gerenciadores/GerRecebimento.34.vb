@@ -15,7 +15,10 @@ Imports System.Text
 Namespace Gerenciadores
 
     Partial Public Class GerRecebimento
+        ' _GerRecebimento is the interface that ComClass declared for the class in another version; a class can't inherit it.
+#If False Then
         Inherits _GerRecebimento
+#End If
 
         ''' <summary>
         ''' Traz todas parcelas de financiamento realmente recebidas (que possuem extrato auditoria)

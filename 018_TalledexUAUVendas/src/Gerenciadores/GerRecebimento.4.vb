@@ -17,7 +17,10 @@ Imports Talledex.UAU.CalculoParcelas.Interfaces
 
 Namespace Gerenciadores
 Partial Public Class GerRecebimento
+    ' _GerRecebimento is the interface that ComClass declared for the class in another version; a class can't inherit it.
+#If False Then
     Inherits GerRecebimento._GerRecebimento
+#End If
 
     ''' <summary>
     ''' Validates a receipt against sales proposals. It checks each distinct proposal once, then

@@ -327,7 +327,7 @@ Namespace Importacao
             Dim chave As String
             Dim numeroVenda1 As Integer = 0
             For Each objIten As KeyValuePair(Of String, Integer) In dicionarioDeParaDeVendas
-                chave = CustomToUpper(Empresa & "|" & Obra & "|").ToString
+                chave = (Empresa & "|" & Obra & "|").CustomToUpper().ToString
                 ' The key is matched with Contains, which is case-sensitive. The upper-cased
                 ' prefix therefore only matches keys that were stored upper-case.
                 If objIten.Key.Contains(chave) Then

@@ -1,4 +1,4 @@
-using Talledex.UAU.Repositorio.Integracao;
+using static Talledex.UAU.Repositorio.Integracao;
 using Talledex.UAU.DocumentosDigitais.Helpers;
 using System.Linq;
 

@@ -96,7 +96,7 @@ namespace Talledex.UAU.DocumentosDigitais.AssineOnline
             {
                 // The envelope is stored with the template id as its external number;
                 // ConcluirEvenlopeEnvio and CriarEnvelopeAtualizar look it up by that id.
-                envelope = unit.NewService<IDocumentosEnvelopesService>().EnvelopesCreateNew(this._acessoAssineOnLine.ConfiguracaoAssineOnLine.Num_int, descricao, RespostaEnvelope.id.ToString());
+                envelope = unit.NewService<IDocumentosEnvelopesService>().EnvelopesCreateNew(this._acessoAssineOnLine.ConfiguracaoAssineOnLine.Num_int, descricao, RespostaEnvelope.id.ToString(), (byte)StatusEnvelopes.Criado);
             }
 
             EnvelopesRepository.GravarEnvelopeAssinaturaDocumentos(IntegracaoTipos.GetNome_int().AssineOnLine, envelope, ConverterDocumentos(documentos),pessoas.ToArray());

@@ -7,11 +7,11 @@ using Talledex.UAU.Dal.Interfaces.Entity;
 using Talledex.UAU.DocumentosDigitais.Helpers;
 using Talledex.UAU.DocumentosDigitais.Interfaces.ClickSign;
 
-using Talledex.UAU.Helpers.Sistema.UAUInfra;
+using static Talledex.UAU.Helpers.Sistema.UAUInfra;
 
 using Talledex.UAU.Injector.Clientes;
 
-using Talledex.UAU.Repositorio.Integracao;
+using static Talledex.UAU.Repositorio.Integracao;
 
 
 using System.Collections.Generic;

@@ -103,8 +103,8 @@ namespace Talledex.UAU.DocumentosDigitais.DocuSign
                 throw new Exception("Não existe uma configuração valida para usar a DocuSign. Verifique em Utilitarios -> Confirugação de integração -> Assinaturas Digitais.");
             }
             // The JWT audience is the service host with the scheme stripped. The signed assertion
-            // is valid for 4 minutes, so it is built right before the token request.
-            var jwt = new JWTDocuSign(Constantes.UrlDocuSign(AmbienteProducao).Replace("https://", string.Empty).Replace("http://", string.Empty), config.Valor_intc, expMinutes: 4, scope: "signature impersonation");
+            // is valid for 4 hours from now, so it is built right before the token request.
+            var jwt = new JWTDocuSign(Constantes.UrlDocuSign(AmbienteProducao).Replace("https://", string.Empty).Replace("http://", string.Empty), config.Valor_intc, expiraEmHoras: 4, scopoAss: "signature impersonation");
 
             config = ItensConfiguracao.Where(x => x.Configuracao_intc == Constantes.KEY_IntegrationKey).FirstOrDefault();
             // Only the private key is checked for absence. A missing integration key or user name

@@ -1,6 +1,6 @@
 namespace Talledex.UAU.DocumentosDigitais.DocuSign
 {
-    using Talledex.UAU.Repositorio.Integracao;
+    using static Talledex.UAU.Repositorio.Integracao;
     using System.Linq;
 
     internal static class Constantes

@@ -252,7 +252,7 @@ namespace Talledex.UAU.DocumentosDigitais.DocuSign
 
         private EventNotification CreateNotificacaoWebHook()
         {
-            var  apiConfig = FabricaServicos.CriarInstanciaObjeto<IConfiguracao>();
+            var  apiConfig = FabricaServicos.CriarInstanciaObjeto<Talledex.UAU.Seguranca.Interfaces.UauAPIs.IConfiguracao>();
             string url     = apiConfig.ConsultarEnderecoUrlApi();
             if (string.IsNullOrEmpty(url))
             {

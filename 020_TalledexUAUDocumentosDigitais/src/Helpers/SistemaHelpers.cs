@@ -52,7 +52,7 @@ namespace Talledex.UAU.DocumentosDigitais.Helpers
         /// <summary> Retorna a descrição da formatação de status definida no Enum
         ///
         /// </summary>
-        public static string GetDescricaoStatus<TEnum>(TEnum status)
+        public static string GetDescricaoStatus<TEnum>(this TEnum status)
         where TEnum : struct
         {
             // A status without EnumValueAttribute yields an empty string instead of failing.
@@ -67,7 +67,7 @@ namespace Talledex.UAU.DocumentosDigitais.Helpers
         /// <summary> Retorna o valor da formatação de status definida no Enum
         ///
         /// </summary>
-        public static string GetValorStatus<TEnum>(TEnum status)
+        public static string GetValorStatus<TEnum>(this TEnum status)
         where TEnum : struct
         {
             EnumValueAttribute attribute = Values.GetAttribute<EnumValueAttribute>(status as Enum);
@@ -81,7 +81,7 @@ namespace Talledex.UAU.DocumentosDigitais.Helpers
         /// <summary>
         /// Retorna o valor da formatacao de status definida no Enum
         /// </summary>
-        public static int GetValorStatusString<TEnum>(string status)
+        public static int GetValorStatusString<TEnum>(this string status)
         where TEnum : struct
         {
             // Lookup ignores case on both sides; Add throws if two members share a Valor differing
@@ -108,7 +108,7 @@ namespace Talledex.UAU.DocumentosDigitais.Helpers
         /// <summary>
         /// Retorna a descrição da formatacao de status definida no Enum
         /// </summary>
-        public static string GetDescricaoStatusString<TEnum>(string status)
+        public static string GetDescricaoStatusString<TEnum>(this string status)
         where TEnum : struct
         {
             var myDic = new System.Collections.Generic.Dictionary<string, string>();

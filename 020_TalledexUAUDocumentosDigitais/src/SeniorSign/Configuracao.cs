@@ -4,7 +4,7 @@ using Talledex.UAU.Dal.Contracts.Services;
 using Talledex.UAU.Dal.Interfaces.Entity;
 using Talledex.UAU.DocumentosDigitais.Helpers;
 using Talledex.UAU.Helpers.Sistema;
-using Talledex.UAU.Helpers.Sistema.UAUInfra;
+using static Talledex.UAU.Helpers.Sistema.UAUInfra;
 using System;
 using System.Collections.Generic;
 using System.Linq;

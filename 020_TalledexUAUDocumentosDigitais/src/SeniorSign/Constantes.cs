@@ -1,5 +1,5 @@
 using Talledex.UAU.Dal.Interfaces.Entity;
-using Talledex.UAU.Repositorio.Integracao;
+using static Talledex.UAU.Repositorio.Integracao;
 using System.Linq;
 
 namespace Talledex.UAU.DocumentosDigitais.SeniorSign

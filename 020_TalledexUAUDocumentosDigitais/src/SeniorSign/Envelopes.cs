@@ -14,7 +14,7 @@ using System.IO;
 using System.Threading;
 using Talledex.UAU.Api.Client.Core.Enumeradores;
 using Talledex.UAU.DocumentosDigitais.Proxy;
-using Talledex.UAU.Helpers.Sistema.UAUInfra;
+using static Talledex.UAU.Helpers.Sistema.UAUInfra;
 using Newtonsoft.Json;
 using Talledex.UAU.Dal.Contracts;
 using Talledex.UAU.Dal.Contracts.Services;

@@ -2,7 +2,7 @@ using System;
 using UAUADODB;
 using Talledex.UAU.Interfaces.Infra.Criptografia;
 using Talledex.UAU.Repositorio;
-using Talledex.UAU.Repositorio.Integracao;
+using static Talledex.UAU.Repositorio.Integracao;
 using Talledex.UAU.Injector.Clientes;
 using Talledex.UAU.Seguranca.Interfaces.Impersonate;
 using Talledex.UAU.Helpers.Sistema;

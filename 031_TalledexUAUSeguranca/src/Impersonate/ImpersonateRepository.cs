@@ -1,7 +1,7 @@
 using System;
 using System.Text;
 using Talledex.UAU.Repositorio;
-using Talledex.UAU.Repositorio.Integracao;
+using static Talledex.UAU.Repositorio.Integracao;
 using Talledex.UAU.DAL;
 using UAUADODB;
 using System.Collections.Specialized;

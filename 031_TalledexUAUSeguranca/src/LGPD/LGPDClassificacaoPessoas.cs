@@ -132,7 +132,7 @@ namespace Talledex.UAU.Seguranca.LGPD
             var sql = new StringBuilder()
             .AppendLine("SELECT  ISNULL(Classificacao,0) [Classificacao], ISNULL(Codigo,CodigoPessoa) [CodigoPessoa],  TabPessoa.Tipo [Tipo]  ")
             .AppendLine("FROM (\t\t\t    ")
-            .AppendLine(string.Format("\t\tSELECT cod_pes [CodigoPessoa], {0} AS [Tipo] FROM Pessoas  ", (int)enTipoCadastro.Pessoas))
+            .AppendLine(string.Format("\t\tSELECT cod_pes [CodigoPessoa], {0} AS [Tipo] FROM Pessoas  ", (int)enTipoCadastro.Pessoa))
             .AppendLine("\t\tUNION ")
             .AppendLine(string.Format("\t\tSELECT Num_ppt [CodigoPessoa], {0} AS [Tipo] FROM Prospect ", (int)enTipoCadastro.Prospect))
             .AppendLine(") AS TabPessoa ")
@@ -140,11 +140,11 @@ namespace Talledex.UAU.Seguranca.LGPD
             .AppendLine(
              string.Format("SELECT {0} AS Classificacao, ", (int)ClassificacaoLGPD.Funcionario) +
              "CodPes_CapRH AS [Codigo], " +
-             string.Format("{0} AS [Tipo] FROM CapacitacaoRH UNION ", (int)enTipoCadastro.Pessoas))
-            .AppendLine(string.Format("SELECT {0} AS Classificacao, ", (int)ClassificacaoLGPD.Fornecedor) + "CodForn_Ref AS [Codigo], " + string.Format("{0} AS [Tipo] FROM ResumoFiscal UNION ", (int)enTipoCadastro.Pessoas))
-            .AppendLine(string.Format("SELECT {0} AS Classificacao, ", (int)ClassificacaoLGPD.Fornecedor) + "CodForn_dproc AS [Codigo], " + string.Format("{0} AS [Tipo] FROM vwDadosProc UNION ", (int)enTipoCadastro.Pessoas))
-            .AppendLine(string.Format("SELECT {0} AS Classificacao, ", (int)ClassificacaoLGPD.Cliente) + "Cliente_CVen AS [Codigo], " + string.Format("{0} AS [Tipo] FROM VendaClientes UNION ", (int)enTipoCadastro.Pessoas))
-            .AppendLine(string.Format("SELECT {0} AS Classificacao, ", (int)ClassificacaoLGPD.Cliente) + "Cliente_Vrc AS [Codigo], " + string.Format("{0} AS [Tipo] FROM VendaRecClientes UNION ", (int)enTipoCadastro.Pessoas))
+             string.Format("{0} AS [Tipo] FROM CapacitacaoRH UNION ", (int)enTipoCadastro.Pessoa))
+            .AppendLine(string.Format("SELECT {0} AS Classificacao, ", (int)ClassificacaoLGPD.Fornecedor) + "CodForn_Ref AS [Codigo], " + string.Format("{0} AS [Tipo] FROM ResumoFiscal UNION ", (int)enTipoCadastro.Pessoa))
+            .AppendLine(string.Format("SELECT {0} AS Classificacao, ", (int)ClassificacaoLGPD.Fornecedor) + "CodForn_dproc AS [Codigo], " + string.Format("{0} AS [Tipo] FROM vwDadosProc UNION ", (int)enTipoCadastro.Pessoa))
+            .AppendLine(string.Format("SELECT {0} AS Classificacao, ", (int)ClassificacaoLGPD.Cliente) + "Cliente_CVen AS [Codigo], " + string.Format("{0} AS [Tipo] FROM VendaClientes UNION ", (int)enTipoCadastro.Pessoa))
+            .AppendLine(string.Format("SELECT {0} AS Classificacao, ", (int)ClassificacaoLGPD.Cliente) + "Cliente_Vrc AS [Codigo], " + string.Format("{0} AS [Tipo] FROM VendaRecClientes UNION ", (int)enTipoCadastro.Pessoa))
             .AppendLine(string.Format("SELECT {0} AS Classificacao, ", (int)ClassificacaoLGPD.Prospect) + "Num_ppt AS [Codigo], " + string.Format("{0} AS [Tipo] FROM Prospect UNION ", (int)enTipoCadastro.Prospect))
             .AppendLine(string.Format("SELECT {0} AS Classificacao, ", (int)ClassificacaoLGPD.Prospect) + "NumProp_pcli AS [Codigo], " + string.Format("{0} AS [Tipo] FROM PropostaClientes ", (int)enTipoCadastro.Prospect))
             .AppendLine(") AS TabClassificacao ON TabPessoa.CodigoPessoa = TabClassificacao.Codigo")

@@ -80,7 +80,7 @@ namespace Talledex.UAU.Seguranca.LGPD
         /// <summary>
         /// Copies ID and name from an existing layout and attaches a classification.
         /// </summary>
-        internal LayoutFiscal(LayoutFiscal layout, Classificacao[] classificacao)
+        internal LayoutFiscal(LayoutFiscal layout, params Classificacao[] classificacao)
         {
             ID = layout.ID;
             Nome = layout.Nome;

@@ -5,7 +5,7 @@ using System.Collections.Generic;
 using System.Diagnostics;
 using System.Linq;
 using System.Reflection;
-using Talledex.UAU.Helpers.Sistema.UAUInfra;
+using static Talledex.UAU.Helpers.Sistema.UAUInfra;
 
 namespace Talledex.UAU.Seguranca.LGPD
 {
@@ -19,7 +19,7 @@ namespace Talledex.UAU.Seguranca.LGPD
         {
             // Exactly one of the two subject columns holds the code and the other is set to NULL,
             // which matches the two halves of the log query in LogAuditoria.
-            if (contexto.TipoPessoa == TipoPessoa.Fisica)
+            if (contexto.TipoPessoa == enTipoCadastro.Pessoa)
             {
                 infoAuditLog.CodPes_PLog = codigo;
                 infoAuditLog.SetColumnNull("CodProspect_PLog");

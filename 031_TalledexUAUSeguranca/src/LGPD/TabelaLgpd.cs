@@ -18,7 +18,7 @@ using System.Text;
 
 namespace Talledex.UAU.Seguranca.LGPD
 {
-    internal class TabelaLgpd<TRepositorio, TInfo> : ITabelaLgpd where TRepositorio : BusinessEntity where TInfo : BusinessEntityInfo
+    internal class TabelaLgpd<TRepositorio, TInfo> : ITabelaLgpd where TRepositorio : BusinessEntity where TInfo : Info
     {
         /// <summary>
         /// Tipo de classificação da pessoa.
@@ -140,7 +140,7 @@ namespace Talledex.UAU.Seguranca.LGPD
                         // Cod_pesValue is stored as a person code for clients and as a NumPpt
                         // value for every other type. VoltarDadosCriptografia filters by the same
                         // rule.
-                        if (this.TipoPessoa == LGPDClassificacaoPessoas.TipoPersonagem.Cliente)
+                        if (this.TipoPessoa == LGPDClassificacaoPessoas.TipoPersonagem.Pessoa)
                         {
                             info.CodPes_PHash = (int)Cod_pesValue;
                         }
@@ -172,7 +172,7 @@ namespace Talledex.UAU.Seguranca.LGPD
             }
 
             PesHash buscarTabela = new PesHash();
-            if (this.TipoPessoa == LGPDClassificacaoPessoas.TipoPersonagem.Cliente)
+            if (this.TipoPessoa == LGPDClassificacaoPessoas.TipoPersonagem.Pessoa)
             {
                 buscarTabela.Where.CodPes_PHash.Value = Cod_pesValue;
             }
@@ -408,13 +408,13 @@ namespace Talledex.UAU.Seguranca.LGPD
         private string[] ColunasNaoPermiteCriptografia()
         {
             LGPDClassificacaoPessoas classif = new LGPDClassificacaoPessoas();
-            LGPDClassificacaoPessoas.ClassificacaoPessoa tipoClassificacao = classif.BuscarAClassificacaoPessoa(Cod_pesValue, (Talledex.UAU.Repositorio.enTipoCadastro)TipoPessoa);
+            LGPDClassificacaoPessoas.ClassificacaoPessoa tipoClassificacao = classif.BuscarAClassificacaoPessoa(Cod_pesValue, (enTipoCadastro)TipoPessoa);
             string classificacao = string.Empty;
-            // For a person classified as Seguro, no classification filter is applied, so every
+            // For a person classified as Nenhuma, no classification filter is applied, so every
             // column configured for this table counts as not allowed. For other classifications,
             // columns whose classification has the same weight are excluded from that list through
             // NOT IN.
-            if (tipoClassificacao != LGPDClassificacaoPessoas.ClassificacaoPessoa.Seguro)
+            if (tipoClassificacao != LGPDClassificacaoPessoas.ClassificacaoPessoa.Nenhuma)
             {
                 List<DTOPesoClassificacao> pesos = classif.ClassificacaoPorPeso();
                 int[] busca = pesos.Where(x => x.Peso == (int)tipoClassificacao).Select(x => x.Classificacao).ToArray();

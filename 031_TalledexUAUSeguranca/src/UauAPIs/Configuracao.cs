@@ -5,13 +5,13 @@ using Talledex.UAU.Helpers.Sistema;
 using Talledex.UAU.Injector.Clientes;
 using Talledex.UAU.Interfaces.Infra.Criptografia;
 using Talledex.UAU.Repositorio;
-using Talledex.UAU.Repositorio.Integracao;
+using static Talledex.UAU.Repositorio.Integracao;
 using Talledex.UAU.Seguranca.Interfaces.Gerenciadoras;
 using Talledex.UAU.Seguranca.Interfaces.UauAPIs;
 using Talledex.UAU.Seguranca.Permissoes;
 using Talledex.UAU.Seguranca.Permissoes.Dados;
 using Talledex.UAU.Seguranca.Permissoes.Dados.Descritores;
-using Talledex.UAU.Seguranca.Usuarios;
+// using Talledex.UAU.Seguranca.Usuarios; (that namespace would hide the Usuarios table class from IGerUsuarios)
 using System;
 using System.Collections.Generic;
 using UtilsConstantes = Dradevio.Utils.Classes.Constantes;

@@ -6,7 +6,7 @@ using Talledex.UAU.Dal.Contracts;
 using Talledex.UAU.Dal.Contracts.Services;
 using Talledex.UAU.Dal.Interfaces.Entity;
 using Talledex.UAU.Repositorio;
-using Talledex.UAU.Repositorio.Integracao;
+using static Talledex.UAU.Repositorio.Integracao;
 
 namespace Talledex.UAU.Seguranca.UauAPIs
 {
@@ -17,7 +17,7 @@ namespace Talledex.UAU.Seguranca.UauAPIs
 			using (IUauSqlUnitOfWork unitOfWork = UauUnitOfWorkEx.SqlNewUnitOfWork())
 			{
 				var rep = unitOfWork.NewService<IDocumentosDigitaisService>();
-				var registroColl = rep.ConsultarIntegracao(Talledex.UAU.Dal.Contracts.Services.IntegracaoTipos.GetNome_int().UauApi).ToArray();
+				var registroColl = rep.ConsultarIntegracao(new[] { Talledex.UAU.Dal.Contracts.Services.IntegracaoTipos.GetNome_int().UauApi }).ToArray();
 
 				if (registroColl != null && registroColl.Length > 1)
 				{

@@ -1,6 +1,6 @@
 using Talledex.UAU.Cobranca.Services.Modelos;
 using Talledex.UAU.Dal.Interfaces.Dto;
-using ServicoPJBank;
+using static Talledex.UAU.Cobranca.Services.Fabricas.ServicoPJBank;
 using System.Collections.Generic;
 
 namespace Talledex.UAU.Cobranca.Services.Fabricas

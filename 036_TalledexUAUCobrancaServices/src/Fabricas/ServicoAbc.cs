@@ -30,7 +30,7 @@ using Talledex.UAU.Seguranca.Impersonate;
 
 namespace Talledex.UAU.Cobranca.Services.Fabricas
 {
-    public class ServicoAbc : IServiceFactory
+    public partial class ServicoAbc : IServiceFactory
     {
         private AbcPix _pixAbc;
         private IDTOPixGenerico _dtoPix;

@@ -732,7 +732,7 @@ namespace Talledex.UAU.Cobranca.Services.Fabricas
                 CertificadoCSR Certificado = new CertificadoCSR();
                 // Subject fields other than CN are stripped of accents and uppercased; the country
                 // is fixed to BR.
-                var _dadosDeGeracaoDoCertCSRPIX = CSR.GerarInfoCertificado(CN, OU.RemoverAcentuacao().ToUpper(), L.RemoverAcentuacao().ToUpper(), ST.RemoverAcentuacao().ToUpper(), "BR", CSRCobrancaPix.SignatureAlgorithm.SHA256, CSRCobrancaPix.RsaKeyLength._2048);
+                var _dadosDeGeracaoDoCertCSRPIX = CSR.GerarInfoCertificado(CN, OU.RemoverAcentuacao().ToUpper(), L.RemoverAcentuacao().ToUpper(), ST.RemoverAcentuacao().ToUpper(), "BR", CSRCobrancaPix.SignatureAlgorithm.SHA256, CSRCobrancaPix.RsaKeyLength.Length2048Bits);
 
                 var responseCertificado = EnvioArquivoCSR(_dadosDeGeracaoDoCertCSRPIX.Csr, Token);
                 if (responseCertificado.Sucesso == true)
@@ -788,7 +788,7 @@ namespace Talledex.UAU.Cobranca.Services.Fabricas
                     Token = ObterToken("https://sts.itau.com.br/api/oauth/token", CN, clientSecret, certificadoCrt).access_token;
                 }
                  
-                var _dadosDeGeracaoDoCertCSRPIX = CSR.GerarInfoCertificado(CN, OU.RemoverAcentuacao().ToUpper(), L.RemoverAcentuacao().ToUpper(), ST.RemoverAcentuacao().ToUpper(), "BR", CSRCobrancaPix.SignatureAlgorithm.SHA256, CSRCobrancaPix.RsaKeyLength._2048);
+                var _dadosDeGeracaoDoCertCSRPIX = CSR.GerarInfoCertificado(CN, OU.RemoverAcentuacao().ToUpper(), L.RemoverAcentuacao().ToUpper(), ST.RemoverAcentuacao().ToUpper(), "BR", CSRCobrancaPix.SignatureAlgorithm.SHA256, CSRCobrancaPix.RsaKeyLength.Length2048Bits);
 
                 IResultado responseCertificado;
                 if (certificadoVencido)
@@ -994,7 +994,7 @@ namespace Talledex.UAU.Cobranca.Services.Fabricas
                     {
                         _repository.GravarLogErros(TransacaoPixItauConfiguration.MapRespostaItauParaObjetoLogErros(logItau, resultadoTxId.Texto, "PIX Itau por TxId", "Registro PIX", _padraoCobranca));
                         retornoRegistro.Sucesso = false;
-                        retornoRegistro.Mensagens.AppendLine(string.Format("Erro ao consultar o registro por TxId: {0} - {1}. Banco Itaú", resultadoTxId.StatusCode, StatusCode.EnHttpCode.GetStatusCode(resultadoTxId.StatusCode).Descricao));
+                        retornoRegistro.Mensagens.AppendLine(string.Format("Erro ao consultar o registro por TxId: {0} - {1}. Banco Itaú", resultadoTxId.StatusCode, Modelos.StatusCode.EnHttpCode.GetStatusCode(resultadoTxId.StatusCode).Descricao));
                         return retornoRegistro;
                     }
 
@@ -1009,7 +1009,7 @@ namespace Talledex.UAU.Cobranca.Services.Fabricas
                     {
                         _repository.GravarLogErros(TransacaoPixItauConfiguration.MapRespostaItauParaObjetoLogErros(logItau, resultadoQrCode.Texto, "PIX Itau por QrCode", "Registro PIX", _padraoCobranca));
                         retornoRegistro.Sucesso = false;
-                        retornoRegistro.Mensagens.AppendLine(string.Format("Erro ao consultar o registro por QrCode: {0} - {1}. Banco Itaú", resultadoQrCode.StatusCode, StatusCode.EnHttpCode.GetStatusCode(resultadoQrCode.StatusCode).Descricao));
+                        retornoRegistro.Mensagens.AppendLine(string.Format("Erro ao consultar o registro por QrCode: {0} - {1}. Banco Itaú", resultadoQrCode.StatusCode, Modelos.StatusCode.EnHttpCode.GetStatusCode(resultadoQrCode.StatusCode).Descricao));
                         return retornoRegistro;
                     }
 

@@ -29,7 +29,7 @@ namespace Talledex.UAU.Cobranca.Services.Fabricas
     /// the others) uses them. Every call overwrites the shared fields, so one instance should serve
     /// one sequence at a time.
     /// </summary>
-    public class ServicoPJBank : IServiceFactoryIntermediario
+    public partial class ServicoPJBank : IServiceFactoryIntermediario
     {
         private PJBankCredenciamentoConta _credenciamentoPJBank;
         private PJBankEmissaoCobranca     _boletoCobranca;

@@ -1,7 +1,7 @@
 using Talledex.UAU.Cobranca.Services.Dados;
 using Talledex.UAU.Cobranca.Services.Dados.PIX;
 using Talledex.UAU.Cobranca.Services.Dados.Statics;
-using Talledex.UAU.Cobranca.Services.Helpers;
+using Talledex.UAU.Cobranca.Services.Fabricas;
 using Talledex.UAU.Cobranca.Services.Interfaces;
 using Talledex.UAU.Cobranca.Services.Modelos;
 using Talledex.UAU.Cobrancas.Services.Dominios;

@@ -17,6 +17,9 @@ namespace Talledex.UAU.Cobranca.Services.Servicos
         public abstract IResultado EnviarCobranca();
 
         public abstract object ConsultarCobrancaPix();
+        public abstract IResultado ConsultarWebHook();
+        public abstract IResultado ExcluirWebHok();
+        public abstract IResultado IncluirWebHok();
         public abstract string SerializarCobranca();
         public abstract string Url();
     }

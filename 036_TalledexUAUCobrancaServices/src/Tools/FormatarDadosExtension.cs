@@ -5,17 +5,17 @@ namespace Talledex.UAU.Cobranca.Services.Tools
 {
     public static class FormatarDadosExtension
     {
-        static public string FormatarDataParaString(DateTime data)
+        static public string FormatarDataParaString(this DateTime data)
         {
             return data.ToString("yyyy-MM-dd");
         }
 
-        static public string FormatarDataParaStringBradesco(DateTime data)
+        static public string FormatarDataParaStringBradesco(this DateTime data)
         {
             return data.Date.ToString("dd-MM-yyyy");
         }
 
-        static public string FormatarDataParaStringPJBank(DateTime data)
+        static public string FormatarDataParaStringPJBank(this DateTime data)
         {
             // In a custom format '/' is the current culture's date separator, so output uses
             // slashes only under such cultures. The reverse parse below uses the invariant
@@ -23,25 +23,25 @@ namespace Talledex.UAU.Cobranca.Services.Tools
             return data.ToString("MM/dd/yyyy");
         }
 
-        static public string FormatarValorParaString(double valor)
+        static public string FormatarValorParaString(this double valor)
         {
             // The current culture decides the separator, and any comma becomes a dot. Under a
             // comma-decimal culture 1234.5 gives "1234,50", then "1234.50".
             return (string.Format("{0:0.00}", valor)).Replace(',', '.');
         }
 
-        static public string FormatarValorParaString(decimal valor)
+        static public string FormatarValorParaString(this decimal valor)
         {
             return (string.Format("{0:0.00}", valor)).Replace(',', '.');
         }
 
-        static public DateTime FormatarStringParaDatetimePJBank(string data)
+        static public DateTime FormatarStringParaDatetimePJBank(this string data)
         {
             DateTime dataFormatada = DateTime.ParseExact(data, "MM/dd/yyyy", CultureInfo.InvariantCulture);
             return new DateTime(dataFormatada.Year, dataFormatada.Month, dataFormatada.Day);
         }
 
-        static public double FormatarStringParaDouble(string valor)
+        static public double FormatarStringParaDouble(this string valor)
         {
             double val = 0;
             // Null or unparsable input returns 0. Group commas are allowed, so "1,234.50" gives
@@ -51,7 +51,7 @@ namespace Talledex.UAU.Cobranca.Services.Tools
             return val;
         }
 
-        static public string ToStringPadLeft(double valor, int totalWidth, char paddingChar)
+        static public string ToStringPadLeft(this double valor, int totalWidth, char paddingChar)
         {
             // Only a comma separator is removed. Under a comma-decimal culture 12.5 gives "12,50",
             // then "1250"; padded to width 10 with '0' that is "0000001250".

@@ -4,7 +4,7 @@ namespace Talledex.UAU.Cobranca.Services.Tools
 {
     static class FormatarDataExtension
     {
-        public static string UtcDateToString(DateTime Date)
+        public static string UtcDateToString(this DateTime Date)
         {
             // The "s" pattern carries no offset, and no conversion happens here. The caller must
             // pass a UTC value for the "Z" suffix to hold.

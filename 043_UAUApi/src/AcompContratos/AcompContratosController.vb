@@ -673,7 +673,7 @@ Public Class AcompContratosController
     <Route("GravarAcompanhamentoContrato")>
     Public Function GravarAcompanhamentoContrato(ByVal request As GravarAcompanhamentoContratoRequest) As IHttpActionResult
         Try
-            Dim ret As ResultadoExecucao = New ResultadoExecucao
+            Dim ret As Comp.ResultadoExecucao = New Comp.ResultadoExecucao
             ret = AcompanharContrato(request)
             If ret.Sucesso Then
                 Return Ok(ret)
@@ -685,7 +685,7 @@ Public Class AcompContratosController
         End Try
     End Function
 
-    Public Function AcompanharContrato(ByVal request As GravarAcompanhamentoContratoRequest) As ResultadoExecucao
+    Public Function AcompanharContrato(ByVal request As GravarAcompanhamentoContratoRequest) As Comp.ResultadoExecucao
         Try
             Dim objGerPerm As New GerPermissoes
             Dim validadeAcomp As New ValidadeAcompanhamento
@@ -696,7 +696,7 @@ Public Class AcompContratosController
             Dim objconfig As New GerConfiguracoesUAU
             Dim objGerContrBasico As New GerContratos
             Dim usuarioAutenticado As String = AutenticadorHandler.UsuarioAutenticado
-            Dim resultadoExecucao As New ResultadoExecucao
+            Dim resultadoExecucao As New Comp.ResultadoExecucao
 
             acompanhamentos.AdicionarAcompanhamento(oAcomp)
             'verificar aqui todas as devidas permissões de salvar um acompanhamento

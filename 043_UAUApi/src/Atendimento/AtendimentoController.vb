@@ -325,7 +325,7 @@ Namespace Atendimento
             Dim oGerAtendimento = New GerAtendimento
             Dim retorno = String.Empty
             Dim oAtendimento = New AtendimentoInfo
-            Dim resultado = New ResultadoExecucao() With {
+            Dim resultado = New Comp.ResultadoExecucao() With {
                 .Continua = False, .Sucesso = False
             }
             Try
@@ -552,7 +552,7 @@ Namespace Atendimento
 
         <Integracao>
         <Route("GerarPendencia")>
-        <SwaggerResponse(HttpStatusCode.OK, "Requisição realizada com sucesso", GetType(ResultadoExecucao))>
+        <SwaggerResponse(HttpStatusCode.OK, "Requisição realizada com sucesso", GetType(Comp.ResultadoExecucao))>
         <SwaggerResponse(HttpStatusCode.BadRequest, "Não foi possível realizar a ação. Verifique os parâmetros da requisição/acesso à internet.", GetType(ResponseHandler))>
         <SwaggerResponse(HttpStatusCode.InternalServerError, "Ocorreu um erro ao processar a ação. Entre em contato com o administrador do sistema", GetType(ResponseHandler))>
         Public Function GerarPendencia(request As UAUApi.Models.Atendimento.GerarPendenciaRequest) As IHttpActionResult

@@ -10,7 +10,7 @@ Imports Talledex.UAU.Repositorio
 Imports System.Net
 Imports System.Web
 Imports System.Web.Security
-Imports Ms = System.Web.ClientServices.Providers
+Imports MsProviders = System.Web.ClientServices.Providers
 Imports UAUApi.Models.Autenticador
 Imports Microsoft.Web.Http
 Imports Dradevio.Utils
@@ -56,7 +56,7 @@ Namespace Autenticador
 
                 Else
 
-                    If seguranca.ConsultarMetodoLogin = MetodoLogin.ActiveDirectory Then
+                    If seguranca.ConsultarMetodoLogin = MetodoLogin.UsuarioAD Then
                         Try
                             senhaValida = permissao.AutenticarUsuarioPortalUAU(param.Login, param.Senha)
                         Catch ex As Exception
@@ -125,7 +125,7 @@ Namespace Autenticador
                 Dim objUsuarios As New Usuarios
                 Dim dtUsuariosNivel As New DataTable
 
-                If objGerSeguranca.ConsultarMetodoLogin() = MetodoLogin.ActiveDirectory Then
+                If objGerSeguranca.ConsultarMetodoLogin() = MetodoLogin.UsuarioAD Then
                     If objGerPermissoes.AutenticarUsuarioUAU(param.Login, param.Senha) Then
                         objUsuarios = objGerUsuarios.ConsultarUsuarioPorLoginAD(param.Login)
                         If objUsuarios.RowCount > 0 Then
@@ -354,7 +354,7 @@ Namespace Autenticador
             Try
 
                 If Thread.CurrentPrincipal.Identity.IsAuthenticated Then
-                    Dim cp As Ms.ClientFormsAuthenticationMembershipProvider
+                    Dim cp As MsProviders.ClientFormsAuthenticationMembershipProvider
                     cp = Membership.Provider
                     cp.Logout()
                 End If
@@ -417,7 +417,7 @@ Namespace Autenticador
                 Dim objGerUsuarios = New GerUsuarios
                 Dim rs As New UAUADODB.Recordset
                 Dim objLogUsoSistema As New GerLogUsoSistema
-                If seguranca.ConsultarMetodoLogin = MetodoLogin.ActiveDirectory Then
+                If seguranca.ConsultarMetodoLogin = MetodoLogin.UsuarioAD Then
 
                     If permissao.AutenticarUsuarioUAU(param.login, param.senha) Then
 

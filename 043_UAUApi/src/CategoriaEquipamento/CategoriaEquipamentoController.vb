@@ -87,7 +87,7 @@ Namespace CategoriaEquipamento
         <Route("GravarDados")>
         Function GravarDados(request As Models.CategoriaEquipamento.GravarDadosRequest) As IHttpActionResult
             Try
-                Dim o_result As New ResultadoExecucao
+                Dim o_result As New Talledex.UAU.Comp.ResultadoExecucao
                 Dim o_objComp As New GerCategoriaEquipamento
 
                 Dim _objInfo As Talledex.UAU.Repositorio.CategoriaEquipamentoInfo = Utilitarios.ConvertModelOrInfo(Of Talledex.UAU.Repositorio.CategoriaEquipamentoInfo)(request.info_dados, Nothing)
@@ -108,7 +108,7 @@ Namespace CategoriaEquipamento
         <Route("ValidarExclusãoDados")>
         Function ValidarExclusãoDados(request As Models.CategoriaEquipamento.ValidarExclusaoDadosRequest) As IHttpActionResult
             Try
-                Dim o_result As New ResultadoExecucao
+                Dim o_result As New Talledex.UAU.Comp.ResultadoExecucao
                 o_result = New GerCategoriaEquipamento().ValidarExclusaoDados(request.codigo, request.usuario_logado)
                 If Not o_result.Sucesso Then
                     Return Ok(o_result.Mensagem)
@@ -123,7 +123,7 @@ Namespace CategoriaEquipamento
         <Route("ExcluirDados")>
         Function ExcluirDados(request As Models.CategoriaEquipamento.ExcluirDadosRequest) As IHttpActionResult
             Try
-                Dim o_result As New ResultadoExecucao
+                Dim o_result As New Talledex.UAU.Comp.ResultadoExecucao
                 Dim o_objComp As New GerCategoriaEquipamento
                 Dim _objInfo As New Talledex.UAU.Repositorio.CategoriaEquipamentoInfo
                 _objInfo.Codigo_CatEqu = request.codigo

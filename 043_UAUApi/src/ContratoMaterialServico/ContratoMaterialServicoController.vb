@@ -69,7 +69,7 @@ Namespace ContratoMaterialServico
         <Route("AprovarContrato")>
         Public Function AprovarContrato(request As AprovarContratoRequest) As IHttpActionResult
             Try
-                Dim ResultadoExecucao As New ResultadoExecucao
+                Dim ResultadoExecucao As New Comp.ResultadoExecucao
                 Dim gerUsuarios = New GerUsuarios
 
                 If Not String.IsNullOrEmpty(request.departamento) Then
@@ -363,7 +363,7 @@ Namespace ContratoMaterialServico
         <Route("AprovarContratos")>
         Public Function AprovarContratos(request As AprovarContratosRequest) As IHttpActionResult
             Try
-                Dim intip As New ResultadoExecucao
+                Dim intip As New Comp.ResultadoExecucao
                 Dim gerUsuarios = New GerUsuarios
                 Dim contratosComErro As New StringBuilder
                 Dim response As New Comp.ResultadoExecucaoResponse
@@ -974,8 +974,8 @@ Namespace ContratoMaterialServico
         <Route("ReprovarContratos")>
         Public Function ReprovarContratos(request As ReprovarContratoRequest) As IHttpActionResult
             Dim DaoGerContratosCom = New GerContratosCOM
-            Dim listaReturn As New List(Of ResultadoExecucao)
-            Dim result As New ResultadoExecucao
+            Dim listaReturn As New List(Of Comp.ResultadoExecucao)
+            Dim result As New Comp.ResultadoExecucao
 
             Try
                 For Each item In request.contratos
@@ -993,7 +993,7 @@ Namespace ContratoMaterialServico
         <Route("ConsultaAprovacoesAnteriores")>
         Public Function ConsultarAprovacoesAnteriores(request As List(Of ConsultarAprovacoesRealizadasNoContratoRequest)) As IHttpActionResult
             Try
-                Dim aprovacao = New ResultadoExecucao
+                Dim aprovacao = New Comp.ResultadoExecucao
                 Dim daoGerContratos = New DtoDadosAprovacaoContrato
                 Dim aprovacaoItem = New ConsultaUsuariosAprovacoesContratoRequest
                 Dim listaItens As New List(Of String)

@@ -25,7 +25,7 @@ Namespace CorEquipamento
         <Route("ConsultarDadosPorChave")>
         Public Function ConsultarDadosPorChave(ByVal request As Models.CorEquipamento.ConsultarDadosPorChaveRequest) As IHttpActionResult
             Try
-                Dim obj_cor_equipamento As New UAU.Comp.GerCorEquipamento
+                Dim obj_cor_equipamento As New Talledex.UAU.Comp.GerCorEquipamento
                 Dim oDs As New DataSet
                 Dim adapter As New OleDbDataAdapter
 
@@ -44,7 +44,7 @@ Namespace CorEquipamento
         <Route("ConsultarTodosDados")>
         Public Function ConsultarTodosDados() As IHttpActionResult
             Try
-                Dim obj_cor_equipamento As New UAU.Comp.GerCorEquipamento
+                Dim obj_cor_equipamento As New Talledex.UAU.Comp.GerCorEquipamento
                 Dim oDs As New DataSet
                 Dim adapter As New OleDbDataAdapter
 
@@ -62,7 +62,7 @@ Namespace CorEquipamento
         <Route("ConsultarDadosPorDescricao")>
         Public Function ConsultarDadosPorDescricao(ByVal request As Models.CorEquipamento.ConsultarDadosPorDescricaoRequest) As IHttpActionResult
             Try
-                Dim obj_cor_equipamento As New UAU.Comp.GerCorEquipamento
+                Dim obj_cor_equipamento As New Talledex.UAU.Comp.GerCorEquipamento
                 Dim oDs As New DataSet
                 Dim adapter As New OleDbDataAdapter
 
@@ -82,7 +82,7 @@ Namespace CorEquipamento
         Public Function ConsultarInfoDadosPorChave(ByVal request As Models.CorEquipamento.ConsultarInfoDadosPorChaveRequest) As IHttpActionResult
             Try
                 Dim info_dados As UAU.Repositorio.CorEquipamentoInfo
-                Dim objCorEquipamento As UAU.Comp.GerCorEquipamento = New UAU.Comp.GerCorEquipamento()
+                Dim objCorEquipamento As Talledex.UAU.Comp.GerCorEquipamento = New Talledex.UAU.Comp.GerCorEquipamento()
 
                 info_dados = objCorEquipamento.ConsultarDadosPorChave(request.codigo).GetInfoData
                 If IsNothing(info_dados) Then
@@ -102,7 +102,7 @@ Namespace CorEquipamento
         Public Function RetornaProximoCodigo() As IHttpActionResult
             Try
                 Dim info_dados As New CorEquipamentoInfo
-                Dim obj_cor_equipamento As New UAU.Comp.GerCorEquipamento
+                Dim obj_cor_equipamento As New Talledex.UAU.Comp.GerCorEquipamento
 
                 info_dados.Codigo_CorEqu = obj_cor_equipamento.GerarProximoCodigo()
                 Return Ok(info_dados.Codigo_CorEqu)
@@ -118,8 +118,8 @@ Namespace CorEquipamento
         <Route("GravarDados")>
         Public Function GravarDados(ByVal request As Models.CorEquipamento.GravarDadosRequest) As IHttpActionResult
             Try
-                Dim objRet As New UAU.Comp.ResultadoExecucao
-                Dim objCorEquipamento As New UAU.Comp.GerCorEquipamento
+                Dim objRet As New Talledex.UAU.Comp.ResultadoExecucao
+                Dim objCorEquipamento As New Talledex.UAU.Comp.GerCorEquipamento
                 Dim info_dados As CorEquipamentoInfo
 
                 info_dados = Utilitarios.ConvertModelOrInfo(Of CorEquipamentoInfo)(request.info_dados)
@@ -141,8 +141,8 @@ Namespace CorEquipamento
         <Route("ValidarExclusãoDados")>
         Public Function ValidarExclusãoDados(ByVal request As Models.CorEquipamento.ValidarExclusaoDadosRequest) As IHttpActionResult
             Try
-                Dim objRet As New UAU.Comp.ResultadoExecucao
-                objRet = New UAU.Comp.GerCorEquipamento().ValidarExclusaoDados(request.codigo, request.usuario_logado)
+                Dim objRet As New Talledex.UAU.Comp.ResultadoExecucao
+                objRet = New Talledex.UAU.Comp.GerCorEquipamento().ValidarExclusaoDados(request.codigo, request.usuario_logado)
                 If Not objRet.Sucesso Then
                     Return Ok(objRet.Mensagem)
                 End If
@@ -158,8 +158,8 @@ Namespace CorEquipamento
         <Route("ExcluirDados")>
         Public Function ExcluirDados(ByVal request As Models.CorEquipamento.ExcluirDadosRequest) As IHttpActionResult
             Try
-                Dim objRet As New UAU.Comp.ResultadoExecucao
-                Dim objCorEquipamento As New UAU.Comp.GerCorEquipamento
+                Dim objRet As New Talledex.UAU.Comp.ResultadoExecucao
+                Dim objCorEquipamento As New Talledex.UAU.Comp.GerCorEquipamento
                 Dim info_dados As New CorEquipamentoInfo
 
                 info_dados.Codigo_CorEqu = request.codigo

@@ -58,7 +58,7 @@ Namespace CorreioEletronico
         <SwaggerResponseAttribute(System.Net.HttpStatusCode.InternalServerError, "Ocorreu um erro ao processar sua requisição.", GetType(ResponseHandler))>
         Public Function EnviarMailInternoUau(ByVal request As Models.CorreioEletronico.EnviarMailInternoUauRequest) As IHttpActionResult
 
-            Dim objRet As New UAU.Comp.ResultadoExecucao
+            Dim objRet As New Talledex.UAU.Comp.ResultadoExecucao
             Try
                 objRet.Sucesso = True
                 objRet.Continua = True

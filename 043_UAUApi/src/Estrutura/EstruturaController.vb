@@ -22,7 +22,7 @@ Namespace Estrutura
         <Route("InserirItemDeEstrutura")>
         Public Function InserirItemDeEstrutura(request As InserirItemDeEstruturaRequest) As IHttpActionResult
             Dim GerEstrutura As New GerEstrutura
-            Dim Retorno As New ResultadoExecucao
+            Dim Retorno As New Talledex.UAU.Comp.ResultadoExecucao
             Dim chaveUsuario = AutenticadorHandler.UsuarioAutenticado()
             Dim validadePermissao As New ValidadePermissao
             Dim auth As New GerPermissoes
@@ -49,7 +49,7 @@ Namespace Estrutura
         <Route("ExcluirItemDeEstrutura")>
         Public Function ExcluirItemDeEstrutura(request As ExcluirItemDeEstruturaRequest) As IHttpActionResult
             Dim GerEstrutura As New GerEstrutura
-            Dim Retorno As New ResultadoExecucao
+            Dim Retorno As New Talledex.UAU.Comp.ResultadoExecucao
             Dim chaveUsuario = AutenticadorHandler.UsuarioAutenticado()
             Dim validadePermissao As New ValidadePermissao
             Dim auth As New GerPermissoes
@@ -76,7 +76,7 @@ Namespace Estrutura
         <Route("InserirEstrutura")>
         Public Function InserirEstrutura(request As InserirEstruturaRequest) As IHttpActionResult
             Dim GerEstrutura As New GerEstrutura
-            Dim Retorno As New ResultadoExecucao
+            Dim Retorno As New Talledex.UAU.Comp.ResultadoExecucao
             Try
                 Retorno = GerEstrutura.ValidarInserirEstrutura(request.descricao)
 
@@ -105,7 +105,7 @@ Namespace Estrutura
         <Route("InserirItemNaEstrutura")>
         Public Function InserirItemNaEstrutura(request As InserirItemNaEstruturaRequest) As IHttpActionResult
             Dim GerEstrutura As New GerEstrutura
-            Dim Retorno As New ResultadoExecucao
+            Dim Retorno As New Talledex.UAU.Comp.ResultadoExecucao
             Try
                 Retorno = GerEstrutura.InserirItemNaEstrutura(request.codigoEstrutura, request.sequencia, request.tipoEstrutura, request.codigoItem)
                 If Retorno.Sucesso Then
@@ -125,7 +125,7 @@ Namespace Estrutura
         <Route("ExcluirEstrutura")>
         Public Function ExcluirEstrutura(request As ExcluirEstruturaRequest) As IHttpActionResult
             Dim GerEstrutura As New GerEstrutura
-            Dim Retorno As New ResultadoExecucao
+            Dim Retorno As New Talledex.UAU.Comp.ResultadoExecucao
             Try
                 Retorno = GerEstrutura.ExcluirEstrutura(request.codigoEstrutura, request.sequencia.Trim)
                 If Retorno.Sucesso Then

@@ -21,7 +21,7 @@ Public Class FolhaController
     <SwaggerResponse(HttpStatusCode.Unauthorized, "Usuário não está logado!", GetType(ResponseHandler))>
     <SwaggerResponse(HttpStatusCode.InternalServerError, "Ocorreu um erro ao processar sua requisição.", GetType(ResponseHandler))>
     Public Function GravarMovimentacaoMensalObra(request As Models.MovimentacaoObra.MovimentacaoObraRequest) As IHttpActionResult
-        Dim resultadoExecucao As New ResultadoExecucao
+        Dim resultadoExecucao As New Talledex.UAU.Comp.ResultadoExecucao
         Dim gerMovFunc As New GerMovFunc
         Dim usuario As String = AutenticadorHandler.UsuarioAutenticado.ToUpper
         Dim listaMovimentacao As New List(Of Talledex.UAU.Comp.DTOImportaMovimentacao)
@@ -90,7 +90,7 @@ Public Class FolhaController
     <SwaggerResponse(HttpStatusCode.Unauthorized, "Usuário não está logado!", GetType(ResponseHandler))>
     <SwaggerResponse(HttpStatusCode.InternalServerError, "Ocorreu um erro ao processar sua requisição.", GetType(ResponseHandler))>
     Public Function GravarAlocacaoMaoObra(request As Models.AlocacaoMaoObra.AlocacaoMaoObraRequest) As IHttpActionResult
-        Dim resultadoExecucao As ResultadoExecucao
+        Dim resultadoExecucao As Talledex.UAU.Comp.ResultadoExecucao
         Dim usuario As String = AutenticadorHandler.UsuarioAutenticado.ToUpper
         Dim listaAlocacao As New List(Of Talledex.UAU.Comp.DTOImportaAlocacao)
         Dim validadePermissao As New ValidadePermissao
@@ -118,7 +118,7 @@ Public Class FolhaController
                                                       }).ToList()
             For Each alocacao In listaAlocacao
                 Dim gerenciadorCargaAlocacao = New Talledex.UAU.Comp.ImportarArquivo(alocacao)
-                resultadoExecucao = New ResultadoExecucao
+                resultadoExecucao = New Talledex.UAU.Comp.ResultadoExecucao
                 resultadoExecucao = gerenciadorCargaAlocacao.ImportaArquivo
 
                 If Not resultadoExecucao.Sucesso Then
@@ -147,7 +147,7 @@ Public Class FolhaController
 
     End Function
 
-    Private Function RetornaMensagem(resultado As ResultadoExecucao) As List(Of String)
+    Private Function RetornaMensagem(resultado As Talledex.UAU.Comp.ResultadoExecucao) As List(Of String)
         Dim listaMensagem As New List(Of String)
         For i As Int16 = 0 To resultado.QuantidadeMensagens - 1
             listaMensagem.Add(resultado.MensagemPosicao(i))

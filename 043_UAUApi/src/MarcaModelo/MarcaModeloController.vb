@@ -63,7 +63,7 @@ Namespace MarcaModelo
         ''' </summary>
         <Route("ExcluirMarca")> Public Function ExcluirMarca(ByVal request As ExcluirMarcaRequest) As IHttpActionResult
             Dim servico As New GerMarcaModelo
-            Dim resultado As New ResultadoExecucao
+            Dim resultado As New Talledex.UAU.Comp.ResultadoExecucao
             Dim anexoApp As New GerAnexo
             Dim listCodEmp As New List(Of Integer)
             Try

@@ -19,7 +19,7 @@ Partial Public Class MedicaoController
     ''' 0 are skipped. An empty item list succeeds without querying. The first item that fails stops
     ''' the method with a message, and the item lists only the error.
     ''' </summary>
-    Private Function GerarListaItensMedicao(request As ManterMedicaoRequest, usuario As String) As ResultadoExecucao
+    Private Function GerarListaItensMedicao(request As ManterMedicaoRequest, usuario As String) As Comp.ResultadoExecucao
 
         Dim gerAcompaEmExecContrato As New Comp.GerAcompExecContrato()
         Dim geracontratos As New Comp.GerContratos()
@@ -27,7 +27,7 @@ Partial Public Class MedicaoController
         Dim listaAcompanhamento As List(Of Repositorio.AcompExecContratoInfo)
         Dim listaItensContratos As List(Of Repositorio.ItensContratoInfo)
 
-        Dim resposta As New ResultadoExecucao
+        Dim resposta As New Comp.ResultadoExecucao
 
         Try
             If request.Itens.Count = 0 Then
@@ -94,7 +94,7 @@ Partial Public Class MedicaoController
     ''' component's own validation. The first failure returns. The request is changed in place:
     ''' UsrCadastro and CodigoFornecedor may be filled in here.
     ''' </summary>
-    Private Function ValidarGravarMedicao(request As ManterMedicaoRequest, usuario As String) As ResultadoExecucao
+    Private Function ValidarGravarMedicao(request As ManterMedicaoRequest, usuario As String) As Comp.ResultadoExecucao
 
         Dim gerLocalidade As New Comp.GerLocalidade()
         Dim geraMedicao As New Comp.GerMedicao()
@@ -206,7 +206,7 @@ Partial Public Class MedicaoController
     ''' advance of the contract's work. With item links, advances are added either at measurement
     ''' level or per item, never both.
     ''' </summary>
-    Private Function AtualizarAdiantamentosMedicao(request As ManterMedicaoRequest) As ResultadoExecucao
+    Private Function AtualizarAdiantamentosMedicao(request As ManterMedicaoRequest) As Comp.ResultadoExecucao
         Dim resposta As New Comp.ResultadoExecucao
 
         ''Adiantamentos à Nível de Contrato e Não de Centro de Custo            

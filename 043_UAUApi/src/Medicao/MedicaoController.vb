@@ -133,7 +133,7 @@ Partial Public Class MedicaoController
 
         Try
             Dim med As New GerMedicao
-            Dim res As New ResultadoExecucao
+            Dim res As New Talledex.UAU.Comp.ResultadoExecucao
             Dim uss As New GerUsuarios
             Dim rep_med As New Medicoes
             Dim cont_med As New MedicaoContrato
@@ -192,7 +192,7 @@ Partial Public Class MedicaoController
     Public Function ValidaAprovacaoMedicao(request As ValidaAprovacaoMedicaoRequest) As IHttpActionResult
         Try
             Dim val As New ValidacoesContrato
-            Dim res As New ResultadoExecucao
+            Dim res As New Talledex.UAU.Comp.ResultadoExecucao
             res = val.ValidaAprovacaoMedicao(request.empresa, request.contrato, request.cod_medicao,
                                              request.usuario.ToUpper, request.obra, request.departamento, request.cargo,
                                              request.podeaprovarfora_sequencia, True, 0)
@@ -253,7 +253,7 @@ Partial Public Class MedicaoController
     Public Function AprovarMedicaoContratoWEB(request As AprovarMedicaoContratoWEBRequest) As IHttpActionResult
 
         Dim med As New GerMedicao
-        Dim res As New ResultadoExecucao
+        Dim res As New Talledex.UAU.Comp.ResultadoExecucao
         Dim uss As New GerUsuarios
         Dim cont_med As New MedicaoContrato(False)
         Dim rep_med As New Medicoes
@@ -358,7 +358,7 @@ Partial Public Class MedicaoController
     Public Function ConsultarAprovacaoMedicaoPorUsuario(request As ConsultarAprovacaoMedicaoPorUsuarioRequest) As IHttpActionResult
         Try
             Dim med As New Talledex.UAU.Comp.GerMedicao
-            Return ResponseHandler.OkResultadoExecusao(New ResultadoExecucao With
+            Return ResponseHandler.OkResultadoExecusao(New Talledex.UAU.Comp.ResultadoExecucao With
                                                        {
                                                         .Sucesso = med.ConsultarAprovacaoMedicaoPorUsuario(request.contrato, request.codigo_medicao, request.empresa, request.usuario).RowCount > 0
                                                         }, "")
@@ -372,7 +372,7 @@ Partial Public Class MedicaoController
     Public Function AdicionarItemEmMedicaoAberta(request As AdicionarItemEmMedicaoAbertaRequest) As IHttpActionResult
         Try
             Dim reg_med As New GerMedicao
-            Dim MsgResp As New ResultadoExecucao
+            Dim MsgResp As New Talledex.UAU.Comp.ResultadoExecucao
             Dim Resp(1) As String
             MsgResp = reg_med.AdicionarItemEmMedicaoAberta(reg_med.GerarListaInfoItensMedicao(request.data))
             Resp(0) = MsgResp.Sucesso.ToString

@@ -133,7 +133,7 @@ Public Class rptRelatorioIRPF
             ' The formatted CNPJ is written back into the field, so the bound text box shows it.
             ' Null or blank values are left as they are.
             If Not IsDBNull(Me.Fields("CGC_emp").Value) AndAlso Not String.IsNullOrWhiteSpace(Me.Fields("CGC_emp").Value.ToString()) Then
-                Me.Fields("CGC_emp").Value = Utilitarios.FormataCpfCnpj(Me.Fields("CGC_emp").Value.ToString(), 1, False)
+                Me.Fields("CGC_emp").Value = Talledex.UAU.Comp.MetodosGerais.FormataCpfCnpj(Me.Fields("CGC_emp").Value.ToString(), 1, False)
             End If
             ' The payments sub-report is rebuilt only when the company-obra-sale key changes, so
             ' rows of one sale must arrive together. The reset in DataInitialize makes the first

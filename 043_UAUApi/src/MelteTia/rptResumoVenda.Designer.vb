@@ -1,5 +1,7 @@
 Imports UAUApi
+#If False Then ' the class is the designer of the root rptResumoVenda (rptResumoVenda.vb, .2.vb), which calls its InitializeComponent
 Namespace Global.MelteTia
+#End If
 Partial Public Class rptResumoVenda
     Inherits GrapeCity.ActiveReports.SectionReport
 
@@ -1931,5 +1933,58 @@ Partial Public Class rptResumoVenda
 
     End Sub
 
+    Friend WithEvents txtParcela As GrapeCity.ActiveReports.SectionReportModel.TextBox
+    Friend WithEvents txtDtVencimento As GrapeCity.ActiveReports.SectionReportModel.TextBox
+    Friend WithEvents txtValorParcSemDesconto As GrapeCity.ActiveReports.SectionReportModel.TextBox
+    Friend WithEvents txtValorDesconto As GrapeCity.ActiveReports.SectionReportModel.TextBox
+    Friend WithEvents txtValorParcComDesconto As GrapeCity.ActiveReports.SectionReportModel.TextBox
+    Friend WithEvents LinhaCabecalho1 As GrapeCity.ActiveReports.SectionReportModel.Line
+    Friend WithEvents LinhaCabecalho2 As GrapeCity.ActiveReports.SectionReportModel.Line
+    Friend WithEvents imgLogoEmp As GrapeCity.ActiveReports.SectionReportModel.Picture
+    Friend WithEvents txtHoras As GrapeCity.ActiveReports.SectionReportModel.TextBox
+    Friend WithEvents Label43 As GrapeCity.ActiveReports.SectionReportModel.Label
+    Friend WithEvents Label40 As GrapeCity.ActiveReports.SectionReportModel.Label
+    Friend WithEvents txtDtBase As GrapeCity.ActiveReports.SectionReportModel.TextBox
+    Friend WithEvents LabelUsu As GrapeCity.ActiveReports.SectionReportModel.Label
+    Friend WithEvents txtUsuarioRel As GrapeCity.ActiveReports.SectionReportModel.TextBox
+    Friend WithEvents lblCabecalho As GrapeCity.ActiveReports.SectionReportModel.Label
+    Friend WithEvents Label17 As GrapeCity.ActiveReports.SectionReportModel.Label
+    Friend WithEvents txtDataCorrecao As GrapeCity.ActiveReports.SectionReportModel.TextBox
+    Friend WithEvents txtDataRelatorio As GrapeCity.ActiveReports.SectionReportModel.TextBox
+    Friend WithEvents lblSelecionadas As GrapeCity.ActiveReports.SectionReportModel.Label
+    Friend WithEvents txtQtdeParcSel As GrapeCity.ActiveReports.SectionReportModel.TextBox
+    Friend WithEvents lblRodape As GrapeCity.ActiveReports.SectionReportModel.Label
+    Friend WithEvents txtNumeroPagina As GrapeCity.ActiveReports.SectionReportModel.TextBox
+    Friend WithEvents lblPagina As GrapeCity.ActiveReports.SectionReportModel.Label
+    Friend WithEvents linhaRodape As GrapeCity.ActiveReports.SectionReportModel.Line
+    Friend WithEvents Label0 As GrapeCity.ActiveReports.SectionReportModel.Label
+    Friend WithEvents txtCliente As GrapeCity.ActiveReports.SectionReportModel.TextBox
+    Friend WithEvents Label1 As GrapeCity.ActiveReports.SectionReportModel.Label
+    Friend WithEvents txtVenda As GrapeCity.ActiveReports.SectionReportModel.TextBox
+    Friend WithEvents Label3 As GrapeCity.ActiveReports.SectionReportModel.Label
+    Friend WithEvents txtObra As GrapeCity.ActiveReports.SectionReportModel.TextBox
+    Friend WithEvents Line1 As GrapeCity.ActiveReports.SectionReportModel.Line
+    Friend WithEvents lblTotPagas As GrapeCity.ActiveReports.SectionReportModel.Label
+    Friend WithEvents txtTotalDesconto As GrapeCity.ActiveReports.SectionReportModel.TextBox
+    Friend WithEvents txtTotalParcComDesconto As GrapeCity.ActiveReports.SectionReportModel.TextBox
+    Friend WithEvents txtTotalSemDesconto As GrapeCity.ActiveReports.SectionReportModel.TextBox
+    Friend WithEvents Label19 As GrapeCity.ActiveReports.SectionReportModel.Label
+    Friend WithEvents lblParcela As GrapeCity.ActiveReports.SectionReportModel.Label
+    Friend WithEvents lblDtVencimento As GrapeCity.ActiveReports.SectionReportModel.Label
+    Friend WithEvents lblValorParcela As GrapeCity.ActiveReports.SectionReportModel.Label
+    Friend WithEvents Line4 As GrapeCity.ActiveReports.SectionReportModel.Line
+    Friend WithEvents lblTotalParcComDesc As GrapeCity.ActiveReports.SectionReportModel.Label
+    Friend WithEvents lblTotalSemDesconto As GrapeCity.ActiveReports.SectionReportModel.Label
+    Friend WithEvents Label2 As GrapeCity.ActiveReports.SectionReportModel.Label
+    Friend WithEvents txtDescDesconto As GrapeCity.ActiveReports.SectionReportModel.TextBox
+    Friend WithEvents Label14 As GrapeCity.ActiveReports.SectionReportModel.Label
+    Friend WithEvents txtPorcDesc As GrapeCity.ActiveReports.SectionReportModel.TextBox
+    Friend WithEvents lblTipoDesc As GrapeCity.ActiveReports.SectionReportModel.Label
+    Friend WithEvents txtTipoDesconto As GrapeCity.ActiveReports.SectionReportModel.TextBox
+    Friend WithEvents lblHabitese As GrapeCity.ActiveReports.SectionReportModel.Label
+    Friend WithEvents txtHabitese As GrapeCity.ActiveReports.SectionReportModel.TextBox
+
 End Class
+#If False Then ' closes the namespace left out above
 End Namespace
+#End If

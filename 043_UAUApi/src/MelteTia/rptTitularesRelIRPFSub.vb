@@ -14,7 +14,7 @@ Partial Public Class rptTitularesRelIRPFSub
 
                 ' Writes back into the field so the textbox bound to cpf_pes prints the formatted
                 ' number.
-                Me.Fields("cpf_pes").Value = Utilitarios.FormataCpfCnpj(Me.Fields("cpf_pes").Value.ToString(), tipo_pes, False)
+                Me.Fields("cpf_pes").Value = Talledex.UAU.Comp.MetodosGerais.FormataCpfCnpj(Me.Fields("cpf_pes").Value.ToString(), tipo_pes, False)
             End If
 
         Catch ex As Exception

@@ -49,7 +49,7 @@ Partial Public Class PedidoCompraController
     <Route("ConverterUnidade")>
     Public Function ConverterUnidade(request As ConverterUnidadeRequest) As IHttpActionResult
         '2.	Realizar a conversão de preço e quantidade de um insumo com base no preço e quantidade da unidade de origem, mais a informação da unidade de conversão.
-        'Método UAU.Comp.GerConversaoUnid.ConverterUnidade
+        'Método Talledex.UAU.Comp.GerConversaoUnid.ConverterUnidade
 
         Dim gerenteConversao As New Talledex.UAU.Comp.GerConversaoUnid
         Dim ConversaoUnidade As New Comp.GerConversaoUnid.ConversaoUnidade
@@ -85,7 +85,7 @@ Partial Public Class PedidoCompraController
     <Route("ConverterListaUnidade")>
     Public Function ConverterListaUnidade(request As ConverterListaUnidadeRequest) As IHttpActionResult
         '2.	Realizar a conversão de preço e quantidade de um insumo com base no preço e quantidade da unidade de origem, mais a informação da unidade de conversão.
-        'Método UAU.Comp.GerConversaoUnid.ConverterUnidade
+        'Método Talledex.UAU.Comp.GerConversaoUnid.ConverterUnidade
 
         Dim gerenteConversao As New Talledex.UAU.Comp.GerConversaoUnid
         Try
@@ -252,7 +252,7 @@ Partial Public Class PedidoCompraController
 
         Try
 
-            Return Utilitarios.RetornaDataSetJson(UAU.Comp.MetodosGerais.RetornaDataSet(gerPedidos.ConsultarObras(request.codigo_empresa,
+            Return Utilitarios.RetornaDataSetJson(Talledex.UAU.Comp.MetodosGerais.RetornaDataSet(gerPedidos.ConsultarObras(request.codigo_empresa,
                                                                                                                  request.codigo_obra).DefaultView,
                                                                                                                  "Obras"))
 
@@ -366,7 +366,7 @@ Partial Public Class PedidoCompraController
             Dim gerPlanejamento As New Talledex.UAU.Comp.GerPlanejamento
             Dim lista_itens_sipend As New UAUADODB.Recordset
 
-            Return Utilitarios.RetornaDataSetJson(UAU.Comp.MetodosGerais.RetornaDataSet(gerPlanejamento.ConsultarSiPend(request.codigo_empresa,
+            Return Utilitarios.RetornaDataSetJson(Talledex.UAU.Comp.MetodosGerais.RetornaDataSet(gerPlanejamento.ConsultarSiPend(request.codigo_empresa,
                                                                                                                         request.codigo_obra,
                                                                                                                         request.contrato,
                                                                                                                         request.produto,
@@ -425,7 +425,7 @@ Partial Public Class PedidoCompraController
                                                                              0)
             End Select
 
-            Return Utilitarios.RetornaDataSetJson(UAU.Comp.MetodosGerais.RetornaDataSet(lista_itens_sipend))
+            Return Utilitarios.RetornaDataSetJson(Talledex.UAU.Comp.MetodosGerais.RetornaDataSet(lista_itens_sipend))
         Catch ex As Exception
             Return ResponseHandler.ServerError(ex, "")
         End Try
@@ -436,8 +436,8 @@ Partial Public Class PedidoCompraController
     Public Function BuscarCompIns(request As BuscarCompInsRequest) As IHttpActionResult
         Try
 
-            Dim gerPlanejamento As New UAU.Comp.GerPlanejamento
-            Dim lista_compIns = UAU.Comp.MetodosGerais.RetornaDataSet(gerPlanejamento.ConsultarCompIns(request.codigo_empresa,
+            Dim gerPlanejamento As New Talledex.UAU.Comp.GerPlanejamento
+            Dim lista_compIns = Talledex.UAU.Comp.MetodosGerais.RetornaDataSet(gerPlanejamento.ConsultarCompIns(request.codigo_empresa,
                                                                                                         request.codigo_obra,
                                                                                                         request.mes_pl,
                                                                                                         request.servico,
@@ -461,7 +461,7 @@ Partial Public Class PedidoCompraController
         Try
             Dim gerInsumosGeral As New Talledex.UAU.Comp.GerInsumosGeral
 
-            Return Utilitarios.RetornaDataSetJson(UAU.Comp.MetodosGerais.RetornaDataSet(gerInsumosGeral.ConsultarInsumosGeral(Comp.EnumStatus.Ativo,
+            Return Utilitarios.RetornaDataSetJson(Talledex.UAU.Comp.MetodosGerais.RetornaDataSet(gerInsumosGeral.ConsultarInsumosGeral(Comp.EnumStatus.Ativo,
                                                                                                                          False,
                                                                                                                          False,
                                                                                                                          False,

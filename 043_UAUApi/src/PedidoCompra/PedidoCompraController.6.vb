@@ -35,7 +35,7 @@ Namespace PedidoCompra
         <SwaggerResponse(Net.HttpStatusCode.InternalServerError, "Ocorreu um erro ao processar sua requisição.", GetType(ResponseHandler))>
         Public Function GravarPedidoDeCompraDoTipoAdiantamento(request As GerarPedidoDeCompraDoTipoAdiantamentoRequest) As IHttpActionResult
             Dim pedidoRequest As New GravarPedidoDeCompraRequest
-            Dim resultado As New ResultadoExecucao
+            Dim resultado As New Talledex.UAU.Comp.ResultadoExecucao
             Dim listaInsumos As New List(Of Talledex.Uau.Obras.ControleFisicoMod.Classes.InsumoCompraPedido)
             Dim gerControleFisicoOrcamento As New Talledex.UAU.Obras.GerControleFisicoOrcamento
             Dim insumoCompraControleFisico As New Talledex.UAU.Obras.InsumoCompraControleFisico
@@ -56,7 +56,7 @@ Namespace PedidoCompra
                 ' below read its codigo_empresa, codigo_obra and items, not the raw request.
                 pedidoRequest = MontarRequestGravarPedidoMaterial(request, tipoPed.adiantamento, False)
 
-                resultado = New ResultadoExecucao
+                resultado = New Talledex.UAU.Comp.ResultadoExecucao
                 ' The pending linked balance check runs on the built request, so it sees the items
                 ' as they will be saved.
                 resultado = ValidarSaldoPendenteVinculoItemPedido(pedidoRequest)
@@ -120,7 +120,7 @@ Namespace PedidoCompra
         Public Function GravarPedidoDeCompraDoTipoEmergencial(request As GerarPedidoDeCompraDoTipoEmergencialRequest) As IHttpActionResult
 
             Dim gerPedido As New GerPedidos
-            Dim resultado As ResultadoExecucao
+            Dim resultado As Talledex.UAU.Comp.ResultadoExecucao
             Dim pedidoRequest As GravarPedidoDeCompraRequest
             Dim listaInsumos As New List(Of Talledex.Uau.Obras.ControleFisicoMod.Classes.InsumoCompraPedido)
             Dim gerControleFisicoOrcamento As New Talledex.UAU.Obras.GerControleFisicoOrcamento
@@ -136,7 +136,7 @@ Namespace PedidoCompra
                 If resultado.Sucesso Then Return ResponseHandler.BadRequest(resultado.Mensagem)
                 pedidoRequest = MontarRequestGravarPedidoMaterial(request, tipoPed.emergencial, False)
 
-                resultado = New ResultadoExecucao
+                resultado = New Talledex.UAU.Comp.ResultadoExecucao
                 resultado = ValidarSaldoPendenteVinculoItemPedido(pedidoRequest)
                 If (Not resultado.Sucesso) Then Return ResponseHandler.BadRequest(resultado.Mensagem)
 
@@ -167,7 +167,7 @@ Namespace PedidoCompra
         <SwaggerResponse(Net.HttpStatusCode.InternalServerError, "Ocorreu um erro ao processar sua requisição.", GetType(ResponseHandler))>
         Public Function GravarPedidoDeCompraDoTipoPatrimonio(request As GerarPedidoDeCompraDoTipoPatrimonioRequest) As IHttpActionResult
             Dim pedidoRequest As New GravarPedidoDeCompraRequest
-            Dim resultado As New ResultadoExecucao
+            Dim resultado As New Talledex.UAU.Comp.ResultadoExecucao
             Dim listaInsumos As New List(Of Talledex.Uau.Obras.ControleFisicoMod.Classes.InsumoCompraPedido)
             Dim gerControleFisicoOrcamento As New Talledex.UAU.Obras.GerControleFisicoOrcamento
             Dim insumoCompraControleFisico As New Talledex.UAU.Obras.InsumoCompraControleFisico
@@ -183,7 +183,7 @@ Namespace PedidoCompra
                 If resultado.Sucesso Then Return ResponseHandler.BadRequest(resultado.Mensagem)
                 pedidoRequest = MontarRequestGravarPedidoMaterial(request, tipoPed.patrimonio, False)
 
-                resultado = New ResultadoExecucao
+                resultado = New Talledex.UAU.Comp.ResultadoExecucao
                 resultado = ValidarSaldoPendenteVinculoItemPedido(pedidoRequest)
                 If (Not resultado.Sucesso) Then Return ResponseHandler.BadRequest(resultado.Mensagem)
 
@@ -213,7 +213,7 @@ Namespace PedidoCompra
         <SwaggerResponse(Net.HttpStatusCode.InternalServerError, "Ocorreu um erro ao processar sua requisição.", GetType(ResponseHandler))>
         Public Function GravarPedidoDeCompraDoTipoContratoMaterial(request As GerarPedidoDeCompraDoTipoContratoMaterialRequest) As IHttpActionResult
             Dim PedidoRequest As New GravarPedidoDeCompraRequest
-            Dim resultado As New ResultadoExecucao
+            Dim resultado As New Talledex.UAU.Comp.ResultadoExecucao
             Dim listaInsumos As New List(Of Talledex.Uau.Obras.ControleFisicoMod.Classes.InsumoCompraPedido)
             Dim gerControleFisicoOrcamento As New Talledex.UAU.Obras.GerControleFisicoOrcamento
             Dim insumoCompraControleFisico As New Talledex.UAU.Obras.InsumoCompraControleFisico
@@ -254,7 +254,7 @@ Namespace PedidoCompra
         Public Function GravarPedidoDeCompraDoTipoServico(request As GerarPedidoDeCompraDoTipoServicoRequest) As IHttpActionResult
             Try
                 Dim pedidoRequest As New GravarPedidoDeCompraRequest
-                Dim resultado As New ResultadoExecucao
+                Dim resultado As New Talledex.UAU.Comp.ResultadoExecucao
                 resultado = ValidarPedidosDeCompra(request, tipoPed.servico)
                 If (Not resultado.Sucesso) Then Return ResponseHandler.BadRequest(resultado.Mensagem)
                 ' The service permission check uses the usual polarity: a non-success result
@@ -282,7 +282,7 @@ Namespace PedidoCompra
         Public Function GravarPedidoDeCompraDoTipoServicoAdiantamento(request As GerarPedidoDeCompraDoTipoServicoAdiantamentoRequest) As IHttpActionResult
             Try
                 Dim pedidoRequest As New GravarPedidoDeCompraRequest
-                Dim resultado As New ResultadoExecucao
+                Dim resultado As New Talledex.UAU.Comp.ResultadoExecucao
                 resultado = ValidarPedidosDeCompra(request, tipoPed.servicoAdiantamento)
                 If (Not resultado.Sucesso) Then Return ResponseHandler.BadRequest(resultado.Mensagem)
                 resultado = ValidarPermissaoAssistentePedidoServico(request, tipoPed.servicoAdiantamento)
@@ -306,7 +306,7 @@ Namespace PedidoCompra
         Public Function GravarPedidoDeCompraDoTipoServicoEmergencial(request As GerarPedidoDeCompraDoTipoServicoEmergencialRequest) As IHttpActionResult
             Try
                 Dim pedidoRequest As New GravarPedidoDeCompraRequest
-                Dim resultado As New ResultadoExecucao
+                Dim resultado As New Talledex.UAU.Comp.ResultadoExecucao
                 resultado = ValidarPedidosDeCompra(request, tipoPed.servicoEmergencial)
                 If (Not resultado.Sucesso) Then Return ResponseHandler.BadRequest(resultado.Mensagem)
                 resultado = ValidarPermissaoAssistentePedidoServico(request, tipoPed.servicoEmergencial)
@@ -330,7 +330,7 @@ Namespace PedidoCompra
         Public Function GravarPedidoDeCompraDoTipoServicoRegularizacao(request As GerarPedidoDeCompraDoTipoServicoRegularizacaoRequest) As IHttpActionResult
             Try
                 Dim pedidoRequest As New GravarPedidoDeCompraRequest
-                Dim resultado As New ResultadoExecucao
+                Dim resultado As New Talledex.UAU.Comp.ResultadoExecucao
                 resultado = ValidarPedidosDeCompra(request, tipoPed.servicoRegularizacao)
                 If (Not resultado.Sucesso) Then Return ResponseHandler.BadRequest(resultado.Mensagem)
                 resultado = ValidarPermissaoAssistentePedidoServico(request, tipoPed.servicoRegularizacao)
@@ -354,7 +354,7 @@ Namespace PedidoCompra
         Public Function GravarPedidoDeCompraDoTipoServicoComplemento(request As GerarPedidoDeCompraDoTipoServicoComplementoRequest) As IHttpActionResult
             Try
                 Dim pedidoRequest As New GravarPedidoDeCompraRequest
-                Dim resultado As New ResultadoExecucao
+                Dim resultado As New Talledex.UAU.Comp.ResultadoExecucao
                 resultado = ValidarPedidosDeCompra(request, tipoPed.servicoComplemento)
                 If (Not resultado.Sucesso) Then Return ResponseHandler.BadRequest(resultado.Mensagem)
                 resultado = ValidarPermissaoAssistentePedidoServico(request, tipoPed.servicoComplemento)
@@ -378,7 +378,7 @@ Namespace PedidoCompra
         Public Function GravarPedidoDeCompraDoTipoServicoContrato(request As GerarPedidoDeCompraDoTipoServicoContratoRequest) As IHttpActionResult
             Try
                 Dim pedidoRequest As New GravarPedidoDeCompraRequest
-                Dim resultado As New ResultadoExecucao
+                Dim resultado As New Talledex.UAU.Comp.ResultadoExecucao
                 resultado = ValidarPedidosDeCompra(request, tipoPed.servicoContrato)
                 If (Not resultado.Sucesso) Then Return ResponseHandler.BadRequest(resultado.Mensagem)
                 resultado = ValidarPermissaoAssistentePedidoServico(request, tipoPed.servicoContrato)

@@ -1,7 +1,7 @@
 Imports System.Web.Http
 Imports System.Net.Http
 Imports System.Web.Http.Results
-Imports UAU = Talledex.UAU
+Imports TalledexUAU = Talledex.UAU
 Imports UAUApi.Models
 Imports UAUApi.Models.Pessoas
 Imports UAUApi.Models.Pessoa

@@ -26,7 +26,7 @@ Namespace Planejamento
         Private _cachePermissaoUsuario As New Dictionary(Of String, Seguranca.ValidadePermissao)
         Private _cacheEmpresaRowCount As New Dictionary(Of Short, Integer)
         Private _cacheObras As New Dictionary(Of String, Talledex.UAU.Repositorio.Obras)
-        Private _cacheAcessoObra As New Dictionary(Of String, ResultadoExecucao)
+        Private _cacheAcessoObra As New Dictionary(Of String, Talledex.UAU.Comp.ResultadoExecucao)
         Private _cachePlanejamentoControlado As New Dictionary(Of String, Boolean)
 
         <Route("ConsultarPlanProdPorEmpresaObraProduto")>
@@ -71,7 +71,7 @@ Namespace Planejamento
         <Route("RecusaSolicitacaoPlanejamentoGeral")>
         Public Function RecusaSolicitacaoPlanejamentoGeral(request As SolicitacaoPlanejamento) As IHttpActionResult
             Dim classeGerAprovacaoPlanejamento As New GerAprovacaoPlanejamento
-            Dim resultado As New ResultadoExecucao
+            Dim resultado As New Talledex.UAU.Comp.ResultadoExecucao
 
             Try
                 Return ResponseHandler.OkResultadoExecusao(classeGerAprovacaoPlanejamento.RecusarSolicitacaoPlanejamentoGeral(request.NumSolicitacao, request.Usuario))
@@ -111,7 +111,7 @@ Namespace Planejamento
         Function EfetivarAlteracoesPlanejamento(request As EfetivarAlteracaoPlanejamentoRequest) As IHttpActionResult
             Dim classeEfetivarPlanejamento = New EfetivarAprovacaoPlanejamento(request.usuario, "R$", OrigemAlteracaoSI.ManutencaoSI)
             Dim listaPlan = New List(Of Talledex.UAU.Comp.Planejamento)
-            Dim resultado = New ResultadoExecucao
+            Dim resultado = New Talledex.UAU.Comp.ResultadoExecucao
             Dim retorno = ""
 
             Try
@@ -447,7 +447,7 @@ Namespace Planejamento
             End Try
         End Function
 
-        Public Function ObterAcessoUsuarioNaObra(login As String, empresa As String, obra As String) As ResultadoExecucao
+        Public Function ObterAcessoUsuarioNaObra(login As String, empresa As String, obra As String) As Talledex.UAU.Comp.ResultadoExecucao
             Dim cache = String.Format("{0}|{1}|{2}", login, empresa, obra)
 
             Try
@@ -466,9 +466,9 @@ Namespace Planejamento
             End Try
         End Function
 
-        Private Function ValidarListaAtualizarInsumoPlan(planejamento As AtualizarInsumosPlanejamentoRequest, login As String) As ResultadoExecucao
-            Dim resultado = New ResultadoExecucao
-            Dim resultadoAcesso = New ResultadoExecucao
+        Private Function ValidarListaAtualizarInsumoPlan(planejamento As AtualizarInsumosPlanejamentoRequest, login As String) As Talledex.UAU.Comp.ResultadoExecucao
+            Dim resultado = New Talledex.UAU.Comp.ResultadoExecucao
+            Dim resultadoAcesso = New Talledex.UAU.Comp.ResultadoExecucao
             Dim chavePl As String
             Dim permissao = New Seguranca.ValidadePermissao
             Dim periodo As String
@@ -864,7 +864,7 @@ Namespace Planejamento
             Dim retornoSaldoSIList As New List(Of PlanejamentoIntegracao.SaldoSIPlanejada)
             Dim sipend As New SiPend
             Dim classeGerObras As New GerObras
-            Dim resultadoAcesso As New ResultadoExecucao
+            Dim resultadoAcesso As New Talledex.UAU.Comp.ResultadoExecucao
             Dim classeGerEmpresas As New GerEmpresas
             Dim compins As New CompIns
             Dim rsCompIns As New UAUADODB.RecordsetClass
@@ -929,7 +929,7 @@ Namespace Planejamento
         <SwaggerResponse(HttpStatusCode.BadRequest, "Não foi possível realizar sua requisição.", GetType(ResponseHandler))>
         <SwaggerResponse(HttpStatusCode.InternalServerError, "Ocorreu um erro ao processar sua requisição.", GetType(ResponseHandler))>
         Function AtualizarInsumosPlanejamento(request As AtualizarInsumosPlanejamentoRequest) As IHttpActionResult
-            Dim resultado As New ResultadoExecucao
+            Dim resultado As New Talledex.UAU.Comp.ResultadoExecucao
             Dim classeAlterarPlanejamento As EfetivarAprovacaoPlanejamento
             Dim listPlanejamento As List(Of Talledex.UAU.Comp.Planejamento)
             Dim permissao = New Seguranca.ValidadePermissao
@@ -1116,12 +1116,12 @@ Namespace Planejamento
 
         <Route("RecusarSolicitacaoPlanejamentoGeral")>
         <Integracao>
-        <SwaggerResponse(HttpStatusCode.OK, "Recusa da solicitação de planejamento", GetType(ResultadoExecucao))>
+        <SwaggerResponse(HttpStatusCode.OK, "Recusa da solicitação de planejamento", GetType(Talledex.UAU.Comp.ResultadoExecucao))>
         <SwaggerResponse(HttpStatusCode.BadRequest, "Não foi possível realizar sua requisição.", GetType(ResponseHandler))>
         <SwaggerResponse(HttpStatusCode.InternalServerError, "Ocorreu um erro ao processar sua requisição.", GetType(ResponseHandler))>
         Function RecusarSolicitacaoPlanejamentoGeral(request As SolicitacaoPlanejamento) As IHttpActionResult
             Dim classeGerAprovacaoPlanejamento As New GerAprovacaoPlanejamento
-            Dim resultado As New ResultadoExecucao
+            Dim resultado As New Talledex.UAU.Comp.ResultadoExecucao
 
             Try
                 Return ResponseHandler.OkResultadoExecusao(classeGerAprovacaoPlanejamento.RecusarSolicitacaoPlanejamentoGeral(request.NumSolicitacao, request.Usuario))
@@ -1132,12 +1132,12 @@ Namespace Planejamento
 
         <Route("RecusarSolicitacaoPlanejamentoGeralEmLote")>
         <Integracao>
-        <SwaggerResponse(HttpStatusCode.OK, "Recusa da solicitação de planejamento", GetType(ResultadoExecucao))>
+        <SwaggerResponse(HttpStatusCode.OK, "Recusa da solicitação de planejamento", GetType(Talledex.UAU.Comp.ResultadoExecucao))>
         <SwaggerResponse(HttpStatusCode.BadRequest, "Não foi possível realizar sua requisição.", GetType(ResponseHandler))>
         <SwaggerResponse(HttpStatusCode.InternalServerError, "Ocorreu um erro ao processar sua requisição.", GetType(ResponseHandler))>
         Function RecusarSolicitacaoPlanejamentoGeralEmLote(request As SolicitacaoPlanejamento) As IHttpActionResult
             Dim classeGerAprovacaoPlanejamento As New GerAprovacaoPlanejamento
-            Dim resultado As New ResultadoExecucao
+            Dim resultado As New Talledex.UAU.Comp.ResultadoExecucao
 
             Try
                 Return ResponseHandler.OkResultadoExecusao(classeGerAprovacaoPlanejamento.RecusarSolicitacaoPlanejamentoGeralEmLote(request.NumSolicitacoes, request.Usuario))
@@ -1148,12 +1148,12 @@ Namespace Planejamento
 
         <Route("AprovarSolicitacaoPlanejamento")>
         <Integracao>
-        <SwaggerResponse(HttpStatusCode.OK, "Aprovar solicitação de planejamento", GetType(ResultadoExecucao))>
+        <SwaggerResponse(HttpStatusCode.OK, "Aprovar solicitação de planejamento", GetType(Talledex.UAU.Comp.ResultadoExecucao))>
         <SwaggerResponse(HttpStatusCode.BadRequest, "Não foi possível realizar sua requisição.", GetType(ResponseHandler))>
         <SwaggerResponse(HttpStatusCode.InternalServerError, "Ocorreu um erro ao processar sua requisição.", GetType(ResponseHandler))>
         Function AprovarSolicitacaoPlanejamento(request As AprovarSolicitacaoPlanejamentoRequest) As IHttpActionResult
             Dim classeEfetivarSolicitacao As New EfetivarAprovacaoPlanejamento(request.Usuario, "R$")
-            Dim resultado = New ResultadoExecucao
+            Dim resultado = New Talledex.UAU.Comp.ResultadoExecucao
 
             Try
                 Return ResponseHandler.OkResultadoExecusao(classeEfetivarSolicitacao.AprovarSolicitacao(request.NumSolicitacao, request.Departamento, request.Cargo))
@@ -1164,12 +1164,12 @@ Namespace Planejamento
 
         <Route("AprovarSolicitacaoPlanejamentoEmLote")>
         <Integracao>
-        <SwaggerResponse(HttpStatusCode.OK, "Aprovar solicitação de planejamento", GetType(ResultadoExecucao))>
+        <SwaggerResponse(HttpStatusCode.OK, "Aprovar solicitação de planejamento", GetType(Talledex.UAU.Comp.ResultadoExecucao))>
         <SwaggerResponse(HttpStatusCode.BadRequest, "Não foi possível realizar sua requisição.", GetType(ResponseHandler))>
         <SwaggerResponse(HttpStatusCode.InternalServerError, "Ocorreu um erro ao processar sua requisição.", GetType(ResponseHandler))>
         Function AprovarSolicitacaoPlanejamentoEmLote(request As AprovarSolicitacaoPlanejamentoEmLoteRequest) As IHttpActionResult
             Dim classeEfetivarSolicitacao As New EfetivarAprovacaoPlanejamento(request.Usuario, "R$")
-            Dim resultado = New ResultadoExecucao
+            Dim resultado = New Talledex.UAU.Comp.ResultadoExecucao
 
             Try
                 Return ResponseHandler.OkResultadoExecusao(classeEfetivarSolicitacao.AprovarSolicitacaoEmLote(request.NumSolicitacoes, request.Departamento, request.Cargo, Nothing))
@@ -1180,12 +1180,12 @@ Namespace Planejamento
 
         <Route("AprovarSolicitacaoPlanejamentoServicosEmLote")>
         <Integracao>
-        <SwaggerResponse(HttpStatusCode.OK, "Aprovar solicitação de planejamento de serviços em lote.", GetType(ResultadoExecucao))>
+        <SwaggerResponse(HttpStatusCode.OK, "Aprovar solicitação de planejamento de serviços em lote.", GetType(Talledex.UAU.Comp.ResultadoExecucao))>
         <SwaggerResponse(HttpStatusCode.BadRequest, "Não foi possível realizar sua requisição.", GetType(ResponseHandler))>
         <SwaggerResponse(HttpStatusCode.InternalServerError, "Ocorreu um erro ao processar sua requisição.", GetType(ResponseHandler))>
         Function AprovarSolicitacaoPlanejamentoServicosEmLote(request As SolicitacaoPlanejamentoServico) As IHttpActionResult
             Dim classeEfetivarSolicitacao As New EfetivarAprovacaoPlanejamento(request.Usuario, "R$")
-            Dim resultado = New ResultadoExecucao
+            Dim resultado = New Talledex.UAU.Comp.ResultadoExecucao
             Dim chave = New StringBuilder
 
             Dim listaChaves As New List(Of String)
@@ -1205,12 +1205,12 @@ Namespace Planejamento
 
         <Route("AprovarSolicitacaoPlanejamentoInsumosEmLote")>
         <Integracao>
-        <SwaggerResponse(HttpStatusCode.OK, "Aprovar solicitação de planejamento de insumos em lote.", GetType(ResultadoExecucao))>
+        <SwaggerResponse(HttpStatusCode.OK, "Aprovar solicitação de planejamento de insumos em lote.", GetType(Talledex.UAU.Comp.ResultadoExecucao))>
         <SwaggerResponse(HttpStatusCode.BadRequest, "Não foi possível realizar sua requisição.", GetType(ResponseHandler))>
         <SwaggerResponse(HttpStatusCode.InternalServerError, "Ocorreu um erro ao processar sua requisição.", GetType(ResponseHandler))>
         Function AprovarSolicitacaoPlanejamentoInsumosEmLote(request As AprovarSolicitacaoPlanejamentoInsumosEmLoteRequest) As IHttpActionResult
             Dim classeEfetivarSolicitacao As New EfetivarAprovacaoPlanejamento(request.Usuario, "R$")
-            Dim resultado = New ResultadoExecucao
+            Dim resultado = New Talledex.UAU.Comp.ResultadoExecucao
 
             Try
                 Return ResponseHandler.OkResultadoExecusao(classeEfetivarSolicitacao.AprovarSolicitacaoInsumosEmLote(request.IdsItensSolicitacao, request.Departamento, request.Cargo))
@@ -1221,12 +1221,12 @@ Namespace Planejamento
 
         <Route("InserirServicoPlanejamento")>
         <Integracao>
-        <SwaggerResponse(HttpStatusCode.OK, "Inserir serviços no planejamento.", GetType(ResultadoExecucao))>
+        <SwaggerResponse(HttpStatusCode.OK, "Inserir serviços no planejamento.", GetType(Talledex.UAU.Comp.ResultadoExecucao))>
         <SwaggerResponse(HttpStatusCode.BadRequest, "Não foi possível realizar sua ação.", GetType(ResponseHandler))>
         <SwaggerResponse(HttpStatusCode.InternalServerError, "Ocorreu um erro ao processar sua ação.", GetType(ResponseHandler))>
         Function InserirServicoPlanejamento(req As InserirServicoPlanejamento) As IHttpActionResult
             Dim planejamentoObra As New GerPlanejamentoObra(req.Usuario)
-            Dim resultado = New ResultadoExecucao
+            Dim resultado = New Talledex.UAU.Comp.ResultadoExecucao
 
             Try
                 Return ResponseHandler.OkResultadoExecusao(planejamentoObra.InserirPlanTotal(req.Empresa, req.Obra, req.Item, req.Servico, req.Produto, req.Contrato, req.TipoDeCusto))
@@ -1237,12 +1237,12 @@ Namespace Planejamento
 
         <Route("InserirServicoPlanejamentoIntegrado")>
         <Integracao>
-        <SwaggerResponse(HttpStatusCode.OK, "Inserir serviços no planejamento integrado.", GetType(ResultadoExecucao))>
+        <SwaggerResponse(HttpStatusCode.OK, "Inserir serviços no planejamento integrado.", GetType(Talledex.UAU.Comp.ResultadoExecucao))>
         <SwaggerResponse(HttpStatusCode.BadRequest, "Não foi possível realizar sua ação.", GetType(ResponseHandler))>
         <SwaggerResponse(HttpStatusCode.InternalServerError, "Ocorreu um erro ao processar sua ação.", GetType(ResponseHandler))>
         Function InserirServicoPlanejamentoIntegrado(req As InserirServicoPlanejamentoIntegrado) As IHttpActionResult
             Dim planejamentoObra As New GerPlanejamentoObra(req.Usuario)
-            Dim resultado = New ResultadoExecucao
+            Dim resultado = New Talledex.UAU.Comp.ResultadoExecucao
 
             Try
                 Return ResponseHandler.OkResultadoExecusao(planejamentoObra.InserirPlanTotal(req.Empresa, req.Obra, req.Item, req.Servico, req.Produto, req.Contrato, req.TipoDeCusto, req.CodigoExterno))
@@ -1298,12 +1298,12 @@ Namespace Planejamento
 
         <Route("AtualizarServicoPlanejamento")>
         <Integracao>
-        <SwaggerResponse(HttpStatusCode.OK, "Atualizar serviço do planejamento.", GetType(ResultadoExecucao))>
+        <SwaggerResponse(HttpStatusCode.OK, "Atualizar serviço do planejamento.", GetType(Talledex.UAU.Comp.ResultadoExecucao))>
         <SwaggerResponse(HttpStatusCode.BadRequest, "Não foi possível realizar sua ação.", GetType(ResponseHandler))>
         <SwaggerResponse(HttpStatusCode.InternalServerError, "Ocorreu um erro ao processar sua ação.", GetType(ResponseHandler))>
         Function AtualizarServicoPlanejamento(req As AtualizarServicoPlanejamento) As IHttpActionResult
             Dim planejamentoObra As New GerPlanejamentoObra
-            Dim resultado = New ResultadoExecucao
+            Dim resultado = New Talledex.UAU.Comp.ResultadoExecucao
             Dim planejamentoTotalInfo As PlanTotalInfo
 
             Try
@@ -1326,12 +1326,12 @@ Namespace Planejamento
 
         <Route("AtualizarServicoPlanejamentoIntegrado")>
         <Integracao>
-        <SwaggerResponse(HttpStatusCode.OK, "Atualizar serviço do planejamento integrado.", GetType(ResultadoExecucao))>
+        <SwaggerResponse(HttpStatusCode.OK, "Atualizar serviço do planejamento integrado.", GetType(Talledex.UAU.Comp.ResultadoExecucao))>
         <SwaggerResponse(HttpStatusCode.BadRequest, "Não foi possível realizar sua ação.", GetType(ResponseHandler))>
         <SwaggerResponse(HttpStatusCode.InternalServerError, "Ocorreu um erro ao processar sua ação.", GetType(ResponseHandler))>
         Function AtualizarServicoPlanejamentoIntegrado(req As AtualizarServicoPlanejamentoIntegrado) As IHttpActionResult
             Dim planejamentoTotal As New GerPlanTotal(req.Usuario)
-            Dim resultado As New ResultadoExecucao
+            Dim resultado As New Talledex.UAU.Comp.ResultadoExecucao
             Dim planejamentoTotalInfo As New PlanTotalInfo
 
             Dim classeGerPlanejamento = New GerPlanejamento
@@ -1397,12 +1397,12 @@ Namespace Planejamento
 
         <Route("AtualizarItemPlanejamento")>
         <Integracao>
-        <SwaggerResponse(HttpStatusCode.OK, "Atualizar item do planejamento.", GetType(ResultadoExecucao))>
+        <SwaggerResponse(HttpStatusCode.OK, "Atualizar item do planejamento.", GetType(Talledex.UAU.Comp.ResultadoExecucao))>
         <SwaggerResponse(HttpStatusCode.BadRequest, "Não foi possível realizar sua ação.", GetType(ResponseHandler))>
         <SwaggerResponse(HttpStatusCode.InternalServerError, "Ocorreu um erro ao processar sua ação.", GetType(ResponseHandler))>
         Function AtualizarItemPlanejamento(req As AtualizarItemPlanejamento) As IHttpActionResult
             Dim planejamentoTotal As New GerPlanTotal(req.Usuario)
-            Dim resultado As New ResultadoExecucao
+            Dim resultado As New Talledex.UAU.Comp.ResultadoExecucao
             Dim planejamentoTotalInfo As New PlanTotalInfo
 
             Try
@@ -1493,7 +1493,7 @@ Namespace Planejamento
 
         <Route("AtualizarServicoPlanejamentoMes")>
         <Integracao>
-        <SwaggerResponse(HttpStatusCode.OK, "Atualizar serviço do planejamento.", GetType(ResultadoExecucao))>
+        <SwaggerResponse(HttpStatusCode.OK, "Atualizar serviço do planejamento.", GetType(Talledex.UAU.Comp.ResultadoExecucao))>
         <SwaggerResponse(HttpStatusCode.BadRequest, "Não foi possível realizar sua ação.", GetType(ResponseHandler))>
         <SwaggerResponse(HttpStatusCode.InternalServerError, "Ocorreu um erro ao processar sua ação.", GetType(ResponseHandler))>
         Function AtualizarServicoPlanejamentoMes(req As AtualizarServicoPlanejamentoMes) As IHttpActionResult
@@ -1508,7 +1508,7 @@ Namespace Planejamento
 
         <Route("InserirServicoPlanejamentoMes")>
         <Integracao>
-        <SwaggerResponse(HttpStatusCode.OK, "Inserir serviço do planejamento.", GetType(ResultadoExecucao))>
+        <SwaggerResponse(HttpStatusCode.OK, "Inserir serviço do planejamento.", GetType(Talledex.UAU.Comp.ResultadoExecucao))>
         <SwaggerResponse(HttpStatusCode.BadRequest, "Não foi possível realizar sua ação.", GetType(ResponseHandler))>
         <SwaggerResponse(HttpStatusCode.InternalServerError, "Ocorreu um erro ao processar sua ação.", GetType(ResponseHandler))>
         Function InserirServicoPlanejamentoMes(req As AtualizarServicoPlanejamentoMes) As IHttpActionResult
@@ -1538,7 +1538,7 @@ Namespace Planejamento
 
         <Route("AtualizarEstruturaPlanejamento")>
         <Integracao>
-        <SwaggerResponse(HttpStatusCode.OK, "Atualizar estrutura do planejamento.", GetType(ResultadoExecucao))>
+        <SwaggerResponse(HttpStatusCode.OK, "Atualizar estrutura do planejamento.", GetType(Talledex.UAU.Comp.ResultadoExecucao))>
         <SwaggerResponse(HttpStatusCode.BadRequest, "Não foi possível realizar sua ação.", GetType(ResponseHandler))>
         <SwaggerResponse(HttpStatusCode.InternalServerError, "Ocorreu um erro ao processar sua ação.", GetType(ResponseHandler))>
         Function AtualizarEstruturaPlanejamento(req As AtualizarEstruturaPlanejamento) As IHttpActionResult
@@ -1553,7 +1553,7 @@ Namespace Planejamento
 
         <Route("InserirEstruturaPlanejamento")>
         <Integracao>
-        <SwaggerResponse(HttpStatusCode.OK, "Inserir estrutura no planejamento.", GetType(ResultadoExecucao))>
+        <SwaggerResponse(HttpStatusCode.OK, "Inserir estrutura no planejamento.", GetType(Talledex.UAU.Comp.ResultadoExecucao))>
         <SwaggerResponse(HttpStatusCode.BadRequest, "Não foi possível realizar sua ação.", GetType(ResponseHandler))>
         <SwaggerResponse(HttpStatusCode.InternalServerError, "Ocorreu um erro ao processar sua ação.", GetType(ResponseHandler))>
         Function InserirEstruturaPlanejamento(req As InserirEstruturaPlanejamento) As IHttpActionResult
@@ -1627,7 +1627,7 @@ Namespace Planejamento
 
         <Route("ExportarPlanejamentoProduto")>
         <Integracao>
-        <SwaggerResponse(HttpStatusCode.OK, "Exportar itens de um planejamento.", GetType(ResultadoExecucao))>
+        <SwaggerResponse(HttpStatusCode.OK, "Exportar itens de um planejamento.", GetType(Talledex.UAU.Comp.ResultadoExecucao))>
         <SwaggerResponse(HttpStatusCode.BadRequest, "Não foi possível realizar sua ação.", GetType(ResponseHandler))>
         <SwaggerResponse(HttpStatusCode.InternalServerError, "Ocorreu um erro ao processar sua ação.", GetType(ResponseHandler))>
         Function ExportarPlanejamentoProduto(req As ExportarPlanejamentoProduto) As IHttpActionResult
@@ -1770,7 +1770,7 @@ Namespace Planejamento
         Function AprovarSolicitacaoPlanejamentoMobile(request As SolicitacaoPlanejamento) As IHttpActionResult
             Try
                 Dim classeEfetivarSolicitacao = New EfetivarAprovacaoPlanejamento(request.Usuario, "R$")
-                Dim resultado = New ResultadoExecucao
+                Dim resultado = New Talledex.UAU.Comp.ResultadoExecucao
 
                 Return ResponseHandler.OkResultadoExecusao(classeEfetivarSolicitacao.AprovarSolicitacao(request.NumSolicitacao, request.Departamento, request.Cargo))
             Catch ex As Exception
@@ -1781,7 +1781,7 @@ Namespace Planejamento
         <Route("AprovarSolicitacaoPlanejamentoEmLoteMobile")>
         Function AprovarSolicitacaoPlanejamentoEmLoteMobile(request As SolicitacaoPlanejamento) As IHttpActionResult
             Dim classeEfetivarSolicitacao As New EfetivarAprovacaoPlanejamento(request.Usuario, "R$")
-            Dim resultado = New ResultadoExecucao
+            Dim resultado = New Talledex.UAU.Comp.ResultadoExecucao
             Try
 
                 resultado = classeEfetivarSolicitacao.AprovarSolicitacaoEmLote(request.NumSolicitacoes, request.Departamento, request.Cargo, Nothing)
@@ -1797,7 +1797,7 @@ Namespace Planejamento
         Function AprovarSolicitacaoPlanejamentoServicosEmLoteMobile(request As SolicitacaoPlanejamentoServico) As IHttpActionResult
             Try
                 Dim classeEfetivarSolicitacao = New EfetivarAprovacaoPlanejamento(request.Usuario, "R$")
-                Dim resultado = New ResultadoExecucao
+                Dim resultado = New Talledex.UAU.Comp.ResultadoExecucao
                 Dim chave = New StringBuilder
 
 
@@ -1827,7 +1827,7 @@ Namespace Planejamento
         Function AprovarSolicitacaoPlanejamentoInsumosEmLoteMobile(request As SolicitacaoPlanejamento) As IHttpActionResult
             Try
                 Dim classeEfetivarSolicitacao = New EfetivarAprovacaoPlanejamento(request.Usuario, "R$")
-                Dim resultado = New ResultadoExecucao
+                Dim resultado = New Talledex.UAU.Comp.ResultadoExecucao
                 resultado = classeEfetivarSolicitacao.AprovarSolicitacaoInsumosEmLote(request.IdsItensSolicitacao, request.Departamento, request.Cargo)
                 Dim resultadoAPI = New ResultadoExecucaoResponse
                 resultadoAPI.sucesso = resultado.Sucesso
@@ -1844,7 +1844,7 @@ Namespace Planejamento
         Function RecusarSolicitacaoPlanejamentoMobile(request As SolicitacaoPlanejamento) As IHttpActionResult
             Try
                 Dim classeGerAprovacaoPlanejamento As New GerAprovacaoPlanejamento
-                Dim resultado = New ResultadoExecucao
+                Dim resultado = New Talledex.UAU.Comp.ResultadoExecucao
 
                 Return ResponseHandler.OkResultadoExecusao(classeGerAprovacaoPlanejamento.RecusarSolicitacaoPlanejamentoGeral(request.NumSolicitacao, request.Usuario))
             Catch ex As Exception
@@ -1856,7 +1856,7 @@ Namespace Planejamento
         Function RecusarSolicitacaoPlanejamentoGeralEmLoteMobile(request As SolicitacaoPlanejamento) As IHttpActionResult
             Try
                 Dim classeGerAprovacaoPlanejamento As New GerAprovacaoPlanejamento
-                Dim resultado = New ResultadoExecucao
+                Dim resultado = New Talledex.UAU.Comp.ResultadoExecucao
 
                 resultado = classeGerAprovacaoPlanejamento.RecusarSolicitacaoPlanejamentoGeralEmLote(request.NumSolicitacoes, request.Usuario)
                 Dim classeGerLogUsoSistema As New GerLogUsoSistema

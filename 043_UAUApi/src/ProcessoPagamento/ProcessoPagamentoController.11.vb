@@ -224,7 +224,7 @@ Namespace ProcessoPagamento
                 Dim pInfo As New Usuarios
                 Dim pInfoEmpresa As New Empresas
                 Dim pInfoPessoa As New Pessoas
-                Dim pInfoExecucao As New ResultadoExecucao
+                Dim pInfoExecucao As New Talledex.UAU.Comp.ResultadoExecucao
                 Dim pRs As Recordset = New RecordsetClass
                 Dim lstParcelaProcPag As List(Of Talledex.UAU.Comp.IntegracaoMobileAPI.ProcessoPagamento.DTOs.DVQParcelas)
 

@@ -530,7 +530,7 @@ Partial Public Class ProcessoPagamentoController
         Dim Usuario = AutenticadorHandler.UsuarioAutenticado
         Dim infoObras As New Obras
         Dim oCompObras As New GerObras
-        Dim resp As New ResultadoExecucao
+        Dim resp As New Comp.ResultadoExecucao
         Dim oCompServicoPermissoes As New GerPermissoes
         Dim tempPermissaoUsuario As New ValidadePermissao
         Dim oGerNotaFiscalEntrada As New GerNotaFiscalEntrada

@@ -50,12 +50,12 @@ Partial Public Class ProcessoPagamentoController
 
         Dim rscDadosNFe As Recordset = New Recordset
 
-        Dim resultadoExecucao = New ResultadoExecucao
+        Dim resultadoExecucao = New Talledex.UAU.Comp.ResultadoExecucao
 
         Dim compGerAcompEntrega = New Talledex.UAU.Suprimentos.GerAcompEntrega
         Dim usuarioLogado = AutenticadorHandler.UsuarioAutenticado()
 
-        Dim resultadoInserirListaItens = New ResultadoExecucao()
+        Dim resultadoInserirListaItens = New Talledex.UAU.Comp.ResultadoExecucao()
 
         Dim xml As String
 
@@ -173,12 +173,12 @@ Partial Public Class ProcessoPagamentoController
 
         Dim rscDadosCTe As Recordset = New Recordset
 
-        Dim resultadoExecucao = New ResultadoExecucao
+        Dim resultadoExecucao = New Talledex.UAU.Comp.ResultadoExecucao
 
         Dim compGerAcompEntrega = New Talledex.UAU.Suprimentos.GerAcompEntrega
         Dim usuarioLogado = AutenticadorHandler.UsuarioAutenticado()
 
-        Dim resultadoExecInserirCTe = New ResultadoExecucao()
+        Dim resultadoExecInserirCTe = New Talledex.UAU.Comp.ResultadoExecucao()
 
         Dim xml As String
 

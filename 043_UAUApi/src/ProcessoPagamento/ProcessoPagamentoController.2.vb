@@ -5,7 +5,7 @@ Imports System.Net.Http
 Imports System.Web.Http
 Imports UAUApi.Models
 Imports UAUApi.Models.ProcessoPagamento
-Imports UAU = Talledex.UAU.Comp
+Imports UAUComp = Talledex.UAU.Comp
 
 Namespace ProcessoPagamento
     Partial Public Class ProcessoPagamentoController
@@ -78,7 +78,7 @@ Namespace ProcessoPagamento
         Private Function AgrupaParcelasComAcessoPorEmpresaEObra(usuario As String, parcelas As List(Of DVQParcelas)) As List(Of
                 DVQPorObra)
 
-            Dim permissoes As New UAU.GerPermissoes()
+            Dim permissoes As New UAUComp.GerPermissoes()
 
             Try
                 Dim obras = parcelas.GroupBy(Function(x) New With
@@ -121,7 +121,7 @@ Namespace ProcessoPagamento
             Try
 
                 Dim obj = New GerProcessoPagamento()
-                Dim util = New UAU.GerPermissoes()
+                Dim util = New UAUComp.GerPermissoes()
 
                 Dim recordset As UAUADODB.Recordset = obj.ConsultarDVQAgrupadoPorEmpresaEObra(request.login_usuario, False, "",
                                                                                               "")

@@ -50,8 +50,8 @@ Namespace ProcessoPagamento
 
             Dim usuarioAutenticado = AutenticadorHandler.UsuarioAutenticado()
             Dim processos As New List(Of UAUApi.Models.ProcessoPagamento.ProcessoPagamento)
-            Dim resultadoTestePermissao As ResultadoExecucao
-            Dim resultadoPP As New ResultadoExecucao
+            Dim resultadoTestePermissao As Talledex.UAU.Comp.ResultadoExecucao
+            Dim resultadoPP As New Talledex.UAU.Comp.ResultadoExecucao
             Dim rcsVinculados As Dados_Proc
             Dim rcsEstruturaRelatorioPP As Dados_Proc
             Dim objObras As New GerObras
@@ -242,8 +242,8 @@ Namespace ProcessoPagamento
             End Try
         End Function
 
-        Private Function ValidaBancoConta(processoRequest As GravarProcessoRequest, usuario As String) As ResultadoExecucao
-            Dim resultado As New ResultadoExecucao
+        Private Function ValidaBancoConta(processoRequest As GravarProcessoRequest, usuario As String) As Talledex.UAU.Comp.ResultadoExecucao
+            Dim resultado As New Talledex.UAU.Comp.ResultadoExecucao
             Dim integracaoFinanceiro As FinanceiroIntegration = New FinanceiroIntegration()
             Dim IdsEmpresa As List(Of Integer) = New List(Of Integer)()
             Dim resultadoDaCai As List(Of ContaCorrentePorEmpresaUsuario) = New List(Of ContaCorrentePorEmpresaUsuario)()
@@ -303,7 +303,7 @@ Namespace ProcessoPagamento
         <SwaggerResponse(HttpStatusCode.InternalServerError, "Ocorreu um erro ao processar sua requisição.", GetType(ResponseHandler))>
         Public Function ManutencaoProcesso(request As ManutencaoProcessoRequest) As IHttpActionResult
             Try
-                Dim resultadoTestePermissao As New ResultadoExecucao
+                Dim resultadoTestePermissao As New Talledex.UAU.Comp.ResultadoExecucao
                 Dim usuarioAutenticado As String = AutenticadorHandler.UsuarioAutenticado()
 
                 Dim objProcessoPgto As New Talledex.UAU.Comp.GerProcessoPagamento

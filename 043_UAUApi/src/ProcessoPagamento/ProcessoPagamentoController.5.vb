@@ -37,7 +37,7 @@ Namespace ProcessoPagamento
         <SwaggerResponse(HttpStatusCode.InternalServerError, "Ocorreu um erro ao processar sua requisição.", GetType(ResponseHandler))>
         Public Function ManutencaoParcelasProcesso(request As ManutencaoParcelasProcessoRequest) As IHttpActionResult
 
-            Dim mResultado As New ResultadoExecucao
+            Dim mResultado As New Talledex.UAU.Comp.ResultadoExecucao
             Dim xUsuario As String = AutenticadorHandler.UsuarioAutenticado
 
             Dim objProcessoPagto As New GerProcessoPagamento
@@ -252,9 +252,9 @@ Namespace ProcessoPagamento
         ''' due-date order. Each date is validated for the company and site before it is set. An
         ''' empty or missing list leaves every instalment unchanged.
         ''' </summary>
-        Private Function DefinirDataVencimentoParcelas(ByRef listaNovasParcelas As List(Of Parc_ProcInfo), listaDataVencimento As List(Of DataVencimentoParcelaManutencaoRequest), usuario As String) As ResultadoExecucao
+        Private Function DefinirDataVencimentoParcelas(ByRef listaNovasParcelas As List(Of Parc_ProcInfo), listaDataVencimento As List(Of DataVencimentoParcelaManutencaoRequest), usuario As String) As Talledex.UAU.Comp.ResultadoExecucao
 
-            Dim mResultado As New ResultadoExecucao
+            Dim mResultado As New Talledex.UAU.Comp.ResultadoExecucao
             Dim mGerProcesso As New GerProcessoPagamento
 
 
@@ -316,9 +316,9 @@ Namespace ProcessoPagamento
         ''' appears more than once. Example: with 3 instalments, sequence 3 passes and sequence 4
         ''' fails.
         ''' </summary>
-        Private Function ValidarListaAcrescimoParcela(listaValorAcrescimo As List(Of AcrescimoParcelaManutencaoRequest), quantidadeParcela As Integer) As ResultadoExecucao
+        Private Function ValidarListaAcrescimoParcela(listaValorAcrescimo As List(Of AcrescimoParcelaManutencaoRequest), quantidadeParcela As Integer) As Talledex.UAU.Comp.ResultadoExecucao
 
-            Dim mResultado As New ResultadoExecucao
+            Dim mResultado As New Talledex.UAU.Comp.ResultadoExecucao
 
             Try
 
@@ -351,9 +351,9 @@ Namespace ProcessoPagamento
         ''' now, or a sequence that appears more than once. The first failing rule is the only
         ''' message returned.
         ''' </summary>
-        Private Function ValidarListaDataVencimentoParcela(listaDataVencimento As List(Of DataVencimentoParcelaManutencaoRequest), quantidadeParcela As Integer) As ResultadoExecucao
+        Private Function ValidarListaDataVencimentoParcela(listaDataVencimento As List(Of DataVencimentoParcelaManutencaoRequest), quantidadeParcela As Integer) As Talledex.UAU.Comp.ResultadoExecucao
 
-            Dim mResultado As New ResultadoExecucao
+            Dim mResultado As New Talledex.UAU.Comp.ResultadoExecucao
 
             Try
 
@@ -400,11 +400,11 @@ Namespace ProcessoPagamento
         ''' currency set on the object before the call. Exceptions reach the caller's catch, which
         ''' rolls back the transaction.
         ''' </summary>
-        Private Function DistribuirDescontoAcrescimoItemProcesso(empresa As Short, obra As String, processo As Integer, usuario As String, moeda As String) As ResultadoExecucao
+        Private Function DistribuirDescontoAcrescimoItemProcesso(empresa As Short, obra As String, processo As Integer, usuario As String, moeda As String) As Talledex.UAU.Comp.ResultadoExecucao
 
             Dim objApropriacao As New GerSiAprov
 
-            Dim mResultado As New ResultadoExecucao
+            Dim mResultado As New Talledex.UAU.Comp.ResultadoExecucao
 
             Try
 

@@ -2,7 +2,7 @@ Imports System.Web
 Imports System.Web.Http
 
 Imports Swashbuckle.Swagger.Annotations
-Imports UAU = Talledex.UAU
+Imports TalledexUAU = Talledex.UAU
 Imports UAUApi.Client.Models
 Imports UAUApi.Common
 Imports UAUApi.Models
@@ -21,11 +21,11 @@ Namespace ProcessoPagamento
         ''' stopping, so one call reports every bad installment. Only a surcharge total mismatch
         ''' returns early, and what was already loaded stays in processoManutParc.
         ''' </summary>
-        Private Function PreencherValidarParcelasManutencao(ByVal processoRequest As Models.ProcessoPagamento.ManutencaoParcelasProcessoRequest, ByVal usuario As String, ByRef processoManutParc As UAU.Comp.ProcessoPagamento) As UAU.Comp.ResultadoExecucao
-            Dim result As New UAU.Comp.ResultadoExecucao
-            Dim bParcelaBll As New UAU.Repositorio.Parc_Proc
-            Dim ProcessoPagamentoBLL As New UAU.Comp.GerProcessoPagamento
-            Dim financeiroBLL As New UAU.Comp.GerFinanceiro
+        Private Function PreencherValidarParcelasManutencao(ByVal processoRequest As Models.ProcessoPagamento.ManutencaoParcelasProcessoRequest, ByVal usuario As String, ByRef processoManutParc As TalledexUAU.Comp.ProcessoPagamento) As TalledexUAU.Comp.ResultadoExecucao
+            Dim result As New TalledexUAU.Comp.ResultadoExecucao
+            Dim bParcelaBll As New TalledexUAU.Repositorio.Parc_Proc
+            Dim ProcessoPagamentoBLL As New TalledexUAU.Comp.GerProcessoPagamento
+            Dim financeiroBLL As New TalledexUAU.Comp.GerFinanceiro
             ' Sequence numbers for new installment values start at 1 and follow the position in
             ' listaValoresNovasParcelas.
             Dim countSequencia As Integer = 1
@@ -80,7 +80,7 @@ Namespace ProcessoPagamento
                             result.AddMensagem("O valor da parcela não pode ser zerado ou negativo. Verifique a lista de valores das parcelas!")
                             result.Sucesso = False
                         Else
-                            processoManutParc.AdicionarValorParcelaPorSequencia(New UAU.Comp.ValoresParcelaPorSequencia With {.ValorParcela = valorParcelas.valorParcela, .SequenciaParcela = countSequencia})
+                            processoManutParc.AdicionarValorParcelaPorSequencia(New TalledexUAU.Comp.ValoresParcelaPorSequencia With {.ValorParcela = valorParcelas.valorParcela, .SequenciaParcela = countSequencia})
                         End If
                         ' Incremented for rejected values too, so sequences keep matching list
                         ' positions. For example, values 100, 0 and 50 produce only sequences 1
@@ -113,7 +113,7 @@ Namespace ProcessoPagamento
                     ' Uses the same filter as the total above, so only entries that counted toward
                     ' it are applied.
                     For Each acrescimo As Models.ProcessoPagamento.AcrescimoParcelaManutencaoRequest In processoRequest.listaValoresAcrescimoNovasParcelas.FindAll(Function(x) x.sequenciaParcela > 0)
-                        processoManutParc.AdicionarValorAcrescimoParcelaPorSequencia(New UAU.Comp.ValoresAcrescimoParcelaPorSequencia With {.ValorAcrescimo = acrescimo.valorAcrescimo, .SequenciaParcela = acrescimo.sequenciaParcela})
+                        processoManutParc.AdicionarValorAcrescimoParcelaPorSequencia(New TalledexUAU.Comp.ValoresAcrescimoParcelaPorSequencia With {.ValorAcrescimo = acrescimo.valorAcrescimo, .SequenciaParcela = acrescimo.sequenciaParcela})
                     Next
                 End If
 
@@ -130,7 +130,7 @@ Namespace ProcessoPagamento
         ''' per installment in list order. Null columns leave the model property at its default, so
         ''' no database null is copied.
         ''' </summary>
-        Private Function PreencherParcelasGeradasManutencao(ByVal procMntParcelas As UAU.Comp.ProcessoPagamento) As Models.ProcessoPagamento.ManutencaoParcelas
+        Private Function PreencherParcelasGeradasManutencao(ByVal procMntParcelas As TalledexUAU.Comp.ProcessoPagamento) As Models.ProcessoPagamento.ManutencaoParcelas
 
             Dim newParcelas As New Models.ProcessoPagamento.ManutencaoParcelas
             Dim parcela As Models.ProcessoPagamento.Parcelas
@@ -140,7 +140,7 @@ Namespace ProcessoPagamento
                 newParcelas.codigoObra = procMntParcelas.Dados_proc.Obra_Proc
                 newParcelas.numeroProcesso = procMntParcelas.Dados_proc.Num_Proc
                 newParcelas.listaNovasParcelas = New List(Of Models.ProcessoPagamento.Parcelas)
-                For Each bParcela As UAU.Repositorio.Parc_ProcInfo In procMntParcelas.ListaParcProc
+                For Each bParcela As TalledexUAU.Repositorio.Parc_ProcInfo In procMntParcelas.ListaParcProc
                     parcela = New Models.ProcessoPagamento.Parcelas
                     parcela.Numero = bParcela.NumParc_Proc
                     If (Not bParcela.IsColumnNull("DtVencParc_Proc")) Then
@@ -304,11 +304,11 @@ Namespace ProcessoPagamento
         ''' Obra is overwritten with the site code read from the database.
         ''' </summary>
         Private Function PreencherInfoProcessoPagamento(ByVal processoRequest As Models.ProcessoPagamento.GravarProcessoRequest,
-                                                        ByVal usuario As String, Optional processoMedicao As Boolean = False) As UAU.Comp.ProcessoPagamento
+                                                        ByVal usuario As String, Optional processoMedicao As Boolean = False) As TalledexUAU.Comp.ProcessoPagamento
 
-            Dim newProcessoPagamento As New UAU.Comp.ProcessoPagamento
-            Dim obraBLL As New UAU.Comp.GerObras
-            Dim itenBLL As New UAU.Comp.ItensProcessoPagamento
+            Dim newProcessoPagamento As New TalledexUAU.Comp.ProcessoPagamento
+            Dim obraBLL As New TalledexUAU.Comp.GerObras
+            Dim itenBLL As New TalledexUAU.Comp.ItensProcessoPagamento
             Dim obraRet As Talledex.UAU.Repositorio.Obras
 
             Try

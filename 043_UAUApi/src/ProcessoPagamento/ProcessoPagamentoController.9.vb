@@ -69,8 +69,8 @@ Namespace ProcessoPagamento
         ''' one response can list several item problems. CampoValidado stays "-1" only when nothing
         ''' fails.
         ''' </summary>
-        Private Function ValidacoesRequestProcessoPagamento(processoRequest As Models.ProcessoPagamento.GravarProcessoRequest, usuario As String) As ResultadoExecucao
-            Dim resultadoExecucao As New ResultadoExecucao
+        Private Function ValidacoesRequestProcessoPagamento(processoRequest As Models.ProcessoPagamento.GravarProcessoRequest, usuario As String) As Comp.ResultadoExecucao
+            Dim resultadoExecucao As New Comp.ResultadoExecucao
             Dim objNotaFiscalEntradaGeral As New Fiscal.GerNotaFiscalEntrada
             Dim adoEntradaNF As UAUADODB.Recordset = New UAUADODB.RecordsetClass
 
@@ -391,11 +391,11 @@ Namespace ProcessoPagamento
         ''' Checks that each installment's fiscal document is already registered for the request's
         ''' supplier. It does not stop at the first miss, so every missing document is reported.
         ''' </summary>
-        Private Function ValidarDocFiscalparcelasProc(processoRequest As Models.ProcessoPagamento.GravarProcessoRequest) As ResultadoExecucao
+        Private Function ValidarDocFiscalparcelasProc(processoRequest As Models.ProcessoPagamento.GravarProcessoRequest) As Comp.ResultadoExecucao
 
             Try
                 Dim objNotaFiscalEntradaGeral As New Fiscal.GerNotaFiscalEntrada
-                Dim resultadoExecucao As New ResultadoExecucao
+                Dim resultadoExecucao As New Comp.ResultadoExecucao
 
                 resultadoExecucao.Sucesso = True
 
@@ -430,10 +430,10 @@ Namespace ProcessoPagamento
         ''' returns at the first document not found. Missing documents are skipped, and a request
         ''' without DocumentoFiscal passes.
         ''' </summary>
-        Private Function ValidarDocFiscalProcMedicao(processoRequest As Models.ProcessoPagamento.GravarProcessoMedicaoRequest, fornecedor As Integer) As ResultadoExecucao
+        Private Function ValidarDocFiscalProcMedicao(processoRequest As Models.ProcessoPagamento.GravarProcessoMedicaoRequest, fornecedor As Integer) As Comp.ResultadoExecucao
 
             Dim objNotaFiscalEntradaGeral As New Fiscal.GerNotaFiscalEntrada
-            Dim resultadoExecucao As New ResultadoExecucao
+            Dim resultadoExecucao As New Comp.ResultadoExecucao
 
             Dim rsDadosNota As ADODB.Recordset
             Dim dadosNf As New Models.ProcessoPagamento.DocumentoFiscal

@@ -230,11 +230,11 @@ Namespace ProcessoPagamento
         <Route("ValidarAprovacaoProcesso")>
         Public Function ValidarAprovacaoProcesso(request As ValidarAprovacaoProcessoRequest) As System.Web.Http.IHttpActionResult
             Dim GerProcessoPagamento As GerProcessoPagamento
-            Dim resultadoExecucao As ResultadoExecucao
+            Dim resultadoExecucao As Talledex.UAU.Comp.ResultadoExecucao
 
             Try
                 GerProcessoPagamento = New GerProcessoPagamento()
-                resultadoExecucao = New ResultadoExecucao()
+                resultadoExecucao = New Talledex.UAU.Comp.ResultadoExecucao()
                 resultadoExecucao = GerProcessoPagamento.ValidarAprovacaoProcesso(request.cod_empresa, request.cod_obra, request.numero_processo, request.numero_parcela, request.tipo_processo, request.login_usuario, request.aprovar_processo)
 
                 Return ResponseHandler.OkResultadoExecusao(resultadoExecucao, "")
@@ -246,11 +246,11 @@ Namespace ProcessoPagamento
         <Route("AprovarProcesso")>
         Public Function AprovarProcesso(request As AprovarProcessoRequest) As System.Web.Http.IHttpActionResult
             Dim GerProcessoPagamento As GerProcessoPagamento
-            Dim resultadoExecucao As ResultadoExecucao
+            Dim resultadoExecucao As Talledex.UAU.Comp.ResultadoExecucao
 
             Try
                 GerProcessoPagamento = New GerProcessoPagamento()
-                resultadoExecucao = New ResultadoExecucao()
+                resultadoExecucao = New Talledex.UAU.Comp.ResultadoExecucao()
                 resultadoExecucao = GerProcessoPagamento.ValidarAprovacaoProcesso(request.cod_empresa, request.cod_obra, request.numero_processo, request.numero_parcela, CInt(request.tipo_processo), AutenticadorHandler.UsuarioAutenticado, request.aprovaro_processo)
 
                 If resultadoExecucao.Sucesso = True Then
@@ -263,7 +263,7 @@ Namespace ProcessoPagamento
             End Try
         End Function
 
-        Private Function ValidarXMLIntegracaoProcPagamento(xml As String, ByRef resultadoValidacao As ResultadoExecucao) As Boolean
+        Private Function ValidarXMLIntegracaoProcPagamento(xml As String, ByRef resultadoValidacao As Talledex.UAU.Comp.ResultadoExecucao) As Boolean
             Try
                 Dim validadorXML As New Talledex.UAU.Comp.Utilitarios.Web.XML.XMLValidador
                 Dim arqXSDContrato As String() = {Talledex.UAU.Obras.ImportaDados.ConverteXSDparaProcessoPagamento.RetornarSchemaXSDProcPagamento()}
@@ -294,7 +294,7 @@ Namespace ProcessoPagamento
             End Try
         End Function
 
-        Private Function DeserializarXMLProcPagamento(xml As String, ByRef ClasseDeRetorno As Object, ByRef retornoValidacao As ResultadoExecucao) As Boolean
+        Private Function DeserializarXMLProcPagamento(xml As String, ByRef ClasseDeRetorno As Object, ByRef retornoValidacao As Talledex.UAU.Comp.ResultadoExecucao) As Boolean
             Try
                 Dim SerializadorXML As New Talledex.UAU.Comp.Utilitarios.Web.XML.XMLSerializador
                 Dim exceptionDeserializacao As Exception = Nothing

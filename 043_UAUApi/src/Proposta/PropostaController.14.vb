@@ -50,7 +50,7 @@ Namespace Proposta
         Public Function ProcessarRecebimentoParcelas(ByVal request As ProcessarRecebimentoParcelasRequest)
             Try
 
-                Dim resultadoExecRecebimento As New ResultadoExecucao
+                Dim resultadoExecRecebimento As New Talledex.UAU.Comp.ResultadoExecucao
                 Dim gerRecebimento As New Talledex.UAU.Vendas.Gerenciadores.GerRecebimento
                 Dim rs As New ADODB.Recordset
                 Dim gerPropostaVenda As New GerPropostaVenda

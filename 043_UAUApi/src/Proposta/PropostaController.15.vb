@@ -42,7 +42,7 @@ Namespace Proposta
         ''' user access, integration URL, parcel validation, receivable check, establishment lookup,
         ''' value validation, and finally generation.
         ''' </summary>
-        <IntegracaoAttribute()>
+        <Integracao()>
         <Route("GravarPedidoDeRecebimento")>
         <SwaggerResponse(HttpStatusCode.OK, "Requisição realizada com sucesso.", Type:=GetType(IntencaoPedido))>
         <SwaggerResponse(HttpStatusCode.BadRequest, "Não foi possível realizar sua requisição.", Type:=GetType(ResponseHandler))>
@@ -249,7 +249,7 @@ Namespace Proposta
         ''' Cancels a payment request only when every one of its rows is still EmAberto. It returns
         ''' the request as it stands after cancellation.
         ''' </summary>
-        <IntegracaoAttribute()>
+        <Integracao()>
         <Route("CancelarPedidoDeRecebimento")>
         <SwaggerResponse(HttpStatusCode.OK, "Requisição realizada com sucesso.", Type:=GetType(IntencaoPedido))>
         <SwaggerResponse(HttpStatusCode.BadRequest, "Não foi possível realizar sua requisição.", Type:=GetType(ResponseHandler))>
@@ -340,7 +340,7 @@ Namespace Proposta
         ''' Asks the card integration for the current status of a payment request. This runs only if
         ''' at least one of its rows is still EmAberto.
         ''' </summary>
-        <IntegracaoAttribute()>
+        <Integracao()>
         <Route("AtualizarPedidoDeRecebimento")>
         <SwaggerResponse(HttpStatusCode.OK, "Requisição realizada com sucesso.", Type:=GetType(IntencaoPedido))>
         <SwaggerResponse(HttpStatusCode.BadRequest, "Não foi possível realizar sua requisição.", Type:=GetType(ResponseHandler))>
@@ -445,7 +445,7 @@ Namespace Proposta
         ''' Returns a payment request after the configuration, project, access and Visualizacao
         ''' permission checks. No status condition applies.
         ''' </summary>
-        <IntegracaoAttribute()>
+        <Integracao()>
         <Route("ConsultarPedidoDeRecebimento")>
         <SwaggerResponse(HttpStatusCode.OK, "Requisição realizada com sucesso.", Type:=GetType(IntencaoPedido))>
         <SwaggerResponse(HttpStatusCode.BadRequest, "Não foi possível realizar sua requisição.", Type:=GetType(ResponseHandler))>

@@ -111,7 +111,7 @@ Namespace Proposta
             Dim numPropostaInserida As Integer
             Dim resultado As String
             Dim mensagemResultado As String = String.Empty
-            Dim resultadoExec As New ResultadoExecucao
+            Dim resultadoExec As New Talledex.UAU.Comp.ResultadoExecucao
 
             Try
 

@@ -39,7 +39,7 @@ Partial Public Class PropostaController
         Dim objPropostaVendaInfo As New Repositorio.PropostaVendaInfo
         Dim lUsuarioLogado As String
         Dim lErros As New Text.StringBuilder
-        Dim lResultadoExecucao As New ResultadoExecucao
+        Dim lResultadoExecucao As New Comp.ResultadoExecucao
         Dim vlSbComentario As New Text.StringBuilder
         Dim bByte As Byte
         Try

@@ -138,7 +138,7 @@ Namespace RequisicaoDeCompra
             End Try
         End Function
 
-        Private Function GerarProcessoAposUltimaAprovacao(empresa As Short, obra As String, numeroRequisicao As Integer, usuario As String, ByRef numProcesso As Integer, ByRef ordemCompra As Integer) As ResultadoExecucao
+        Private Function GerarProcessoAposUltimaAprovacao(empresa As Short, obra As String, numeroRequisicao As Integer, usuario As String, ByRef numProcesso As Integer, ByRef ordemCompra As Integer) As Comp.ResultadoExecucao
             Dim rProcessoPagtoSimplificado As GerProcessoPagamentoSimplificado = New GerProcessoPagamentoSimplificado
             Try
                 Return rProcessoPagtoSimplificado.GerarProcessoRequisicoesAposUltimaAprovacao(empresa, obra, numeroRequisicao, usuario, numProcesso, ordemCompra, True, "Mobile - UAU Aprovação")
@@ -154,8 +154,8 @@ Namespace RequisicaoDeCompra
         <SwaggerResponse(HttpStatusCode.InternalServerError, "Ocorreu um erro ao processar sua requisição.", GetType(ResponseHandler))>
         Public Function AprovarRequisicoesCompra(request As AprovarRequisicoesCompraRequest) As IHttpActionResult
             Try
-                Dim resultadoExecucaoList As List(Of ResultadoExecucao)
-                Dim resultadoExecucao As ResultadoExecucao
+                Dim resultadoExecucaoList As List(Of Comp.ResultadoExecucao)
+                Dim resultadoExecucao As Comp.ResultadoExecucao
                 Dim rRequisicoesCompra As DtoDadosAprovacaoRequisicaoCompra
                 Dim rUsuarios As GerUsuarios
                 Dim listaUsuarioObras As List(Of ObrasUsuarioValidacao)
@@ -165,8 +165,8 @@ Namespace RequisicaoDeCompra
                 Dim resultado As IHttpActionResult
                 Dim numProcesso, ordemCompra As Integer
 
-                resultadoExecucaoList = New List(Of ResultadoExecucao)
-                resultadoExecucao = New ResultadoExecucao
+                resultadoExecucaoList = New List(Of Comp.ResultadoExecucao)
+                resultadoExecucao = New Comp.ResultadoExecucao
                 rRequisicoesCompra = New DtoDadosAprovacaoRequisicaoCompra
                 rUsuarios = New GerUsuarios
                 listaUsuarioObras = New List(Of ObrasUsuarioValidacao)
@@ -238,7 +238,7 @@ Namespace RequisicaoDeCompra
 
                     resultadoExecucaoList.Add(resultadoExecucao)
                 Next
-                Return Ok(Of List(Of ResultadoExecucao))(resultadoExecucaoList)
+                Return Ok(Of List(Of Comp.ResultadoExecucao))(resultadoExecucaoList)
 
             Catch ex As Exception
                 Return ResponseHandler.ServerError(ex, "")
@@ -252,15 +252,15 @@ Namespace RequisicaoDeCompra
         <SwaggerResponse(HttpStatusCode.InternalServerError, "Ocorreu um erro ao processar sua requisição.", GetType(ResponseHandler))>
         Public Function DesaprovarRequisicoesCompra(request As DesaprovarRequisicoesCompraRequest) As IHttpActionResult
             Try
-                Dim resultadoExecucaoList As List(Of ResultadoExecucao)
-                Dim resultadoExecucao As ResultadoExecucao
+                Dim resultadoExecucaoList As List(Of Comp.ResultadoExecucao)
+                Dim resultadoExecucao As Comp.ResultadoExecucao
                 Dim rRequisicoesCompra As DtoDadosAprovacaoRequisicaoCompra
                 Dim listaUsuarioObras As List(Of ObrasUsuarioValidacao)
                 Dim usuario As String
                 Dim resultado As IHttpActionResult
 
-                resultadoExecucaoList = New List(Of ResultadoExecucao)
-                resultadoExecucao = New ResultadoExecucao
+                resultadoExecucaoList = New List(Of Comp.ResultadoExecucao)
+                resultadoExecucao = New Comp.ResultadoExecucao
                 rRequisicoesCompra = New DtoDadosAprovacaoRequisicaoCompra
                 Dim rUsuarios As GerUsuarios = New GerUsuarios
                 listaUsuarioObras = New List(Of ObrasUsuarioValidacao)
@@ -303,7 +303,7 @@ Namespace RequisicaoDeCompra
                     End If
                     resultadoExecucaoList.Add(resultadoExecucao)
                 Next
-                Return Ok(Of List(Of ResultadoExecucao))(resultadoExecucaoList)
+                Return Ok(Of List(Of Comp.ResultadoExecucao))(resultadoExecucaoList)
 
             Catch ex As Exception
                 Return ResponseHandler.ServerError(ex, "")
@@ -311,12 +311,12 @@ Namespace RequisicaoDeCompra
         End Function
 
 
-        Private Function ValidaPermissaoEmpresaObraUsuario(listaObras As List(Of ObrasUsuarioValidacao)) As ResultadoExecucao
+        Private Function ValidaPermissaoEmpresaObraUsuario(listaObras As List(Of ObrasUsuarioValidacao)) As Comp.ResultadoExecucao
             'Como a rota é só para um usuário logado, podemos validar as obras e empresas que ele possui acesso
 
             Dim rObrUsr As New Talledex.UAU.Repositorio.ObrUsr
-            Dim resultadoExecucao As ResultadoExecucao
-            resultadoExecucao = New ResultadoExecucao
+            Dim resultadoExecucao As Comp.ResultadoExecucao
+            resultadoExecucao = New Comp.ResultadoExecucao
             Dim obraInvalida As String = ""
             Dim empresaInvalida As String = ""
             Dim usuarioNaoCadastrado As String = ""

@@ -234,7 +234,7 @@ Namespace Reserva
             Dim oValidacao As New ValidadePermissao
             Dim oGerReserva As New GerReserva
             Dim usuarioLogado As String = String.Empty
-            Dim oRetorno As New ResultadoExecucao
+            Dim oRetorno As New Talledex.UAU.Comp.ResultadoExecucao
             Dim objGerFechamFiscal As New GerFechamFiscal
             Dim rsReserva As Talledex.UAU.Repositorio.Reserva
             Dim dataMov As New Date
@@ -485,7 +485,7 @@ Namespace Reserva
             Dim oGerReserva As New GerReserva
             Dim drReserva As DataRow
             Dim usuarioLogado As String = String.Empty
-            Dim oRetorno As New ResultadoExecucao
+            Dim oRetorno As New Talledex.UAU.Comp.ResultadoExecucao
             Dim oGerPermissao As New GerPermissoes
             Dim oValidadePermissaoReserva As New ValidadePermissao
             Dim oGerPersonalizacoes As New GerPersonalizacoes
@@ -644,7 +644,7 @@ Namespace Reserva
 
         End Function
 
-        Private Function ValidarEPreencherReserva(dataRow As DataRow, ByRef retorno As ResultadoExecucao, unidPer As UnidadePer, novaReserva As Boolean, usuarioLogado As String, statusContratoUnid As Short) As ReservaInfo
+        Private Function ValidarEPreencherReserva(dataRow As DataRow, ByRef retorno As Talledex.UAU.Comp.ResultadoExecucao, unidPer As UnidadePer, novaReserva As Boolean, usuarioLogado As String, statusContratoUnid As Short) As ReservaInfo
 
             Dim oReservaInfo As ReservaInfo, oReservaNova As New ReservaInfo
             Dim objConfig As New GerConfiguracoesUAU
@@ -897,7 +897,7 @@ Namespace Reserva
 
         End Function
 
-        Private Function ValidarEPreencherTaxa(dataRow As DataRow, ByRef retorno As ResultadoExecucao, ByRef oReserva As ReservaInfo, usuarioLogado As String) As EntSaiEmpAplicInfo
+        Private Function ValidarEPreencherTaxa(dataRow As DataRow, ByRef retorno As Talledex.UAU.Comp.ResultadoExecucao, ByRef oReserva As ReservaInfo, usuarioLogado As String) As EntSaiEmpAplicInfo
 
             Dim oEntSai As EntSaiEmpAplicInfo, oEntSaiNovo As New EntSaiEmpAplicInfo
             Dim objConfig As New GerConfiguracoesUAU

@@ -102,7 +102,7 @@ Public Class TipoCombustivelController
     <Route("ExcluirTipoCombustivel")>
     Public Function ExcluirTipoCombustivel(request As Models.TipoCombustivel.ExcluirTipoCombustivelRequest) As IHttpActionResult
         Try
-            Dim resultado As New ResultadoExecucao
+            Dim resultado As New Talledex.UAU.Comp.ResultadoExecucao
             Dim tipoCombustivel As GerTipoCombustivel = New GerTipoCombustivel()
 
             Dim tipoCombustivelInfo As New TipoCombustivelInfo
@@ -119,7 +119,7 @@ Public Class TipoCombustivelController
     <Route("ValidarExclusãoTipoCombustivel")>
     Public Function ValidarExclusãoTipoCombustivel(request As Models.TipoCombustivel.ValidarExclusaoTipoCombustivelRequest) As IHttpActionResult
         Try
-            Dim resultado As New ResultadoExecucao
+            Dim resultado As New Talledex.UAU.Comp.ResultadoExecucao
             Dim tipoCombustivel As GerTipoCombustivel = New GerTipoCombustivel()
             resultado = tipoCombustivel.ValidarExclusaoTipoCombustivel(request.codigotipo_comb, request.usuario_logado)
 
@@ -133,7 +133,7 @@ Public Class TipoCombustivelController
     <Route("GravarDadosTipoCombustivel")>
     Public Function GravarDadosTipoCombustivel(request As Models.TipoCombustivel.GravarDadosTipoCombustivelRequest) As IHttpActionResult
         Try
-            Dim resultado As New ResultadoExecucao
+            Dim resultado As New Talledex.UAU.Comp.ResultadoExecucao
             Dim tipoCombustivel As GerTipoCombustivel = New GerTipoCombustivel
 
             resultado = tipoCombustivel.GravarDadosTipoCombustivel(Utilitarios.ConvertModelOrInfo(Of TipoCombustivelInfo)(request.infotipo_comb, Nothing), request.usuario_logado)

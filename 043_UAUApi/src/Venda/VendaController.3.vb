@@ -102,9 +102,9 @@ Partial Public Class VendaController
     Public Function ConsultarParcelasDaVenda(ByVal request As Models.Venda.ConsultarParcelasDaVendaRequest) As System.Web.Http.IHttpActionResult
         Try
             Dim gerVendas As New UAU.Vendas.Gerenciadores.GerVenda
-            Dim gerVendaComp As New UAU.Comp.GerVenda
-            Dim gerBoleto As New UAU.Comp.Boletos.GerBoleto
-            Dim configs As New UAU.Comp.GerConfiguracoesUAU
+            Dim gerVendaComp As New Talledex.UAU.Comp.GerVenda
+            Dim gerBoleto As New Talledex.UAU.Comp.Boletos.GerBoleto
+            Dim configs As New Talledex.UAU.Comp.GerConfiguracoesUAU
 
             Dim WnaoCobParcEmBanco As Boolean
             Dim strObjOcorrenciaVinc As String

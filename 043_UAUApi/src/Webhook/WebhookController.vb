@@ -71,7 +71,7 @@ Public Class WebhookController
         Dim response As New HttpResponseMessage()
         Dim GerConfiguracoesUAU As New GerConfiguracoesUAU()
 
-        Dim Resultado As New ResultadoExecucao()
+        Dim Resultado As New Talledex.UAU.Comp.ResultadoExecucao()
         Try
 
             Dim param As List(Of String) = Encoding.UTF8.GetString(Convert.FromBase64String(token)).Split("&").ToList
@@ -140,7 +140,7 @@ Public Class WebhookController
         Dim _pedidos As New PedidosRecebimento
         Dim _gerPedido As New GerPedidoRecebimentoCartao
         Dim _Deletar As Boolean = False
-        Dim _resultado As New ResultadoExecucao
+        Dim _resultado As New Talledex.UAU.Comp.ResultadoExecucao
         Try
             If IsNothing(request.PedidoId) Then
                 Return ResponseHandler.BadRequest("O número do pedido de recebimento não foi informado.", "")
@@ -207,7 +207,7 @@ Public Class WebhookController
             _eventosInfo.Hora_ev = CDate(Date.Now.ToString("HH:mm:ss"))
             _gerEventos.InserirEventos(_eventosInfo)
 
-            Dim resultado As New ResultadoExecucao
+            Dim resultado As New Talledex.UAU.Comp.ResultadoExecucao
             Dim response As New ResponseNotificacaoPix()
             resultado.AddMensagem("Messagem recebida com sucesso.")
 

@@ -294,7 +294,7 @@ namespace Talledex.UAU.ContratosVendas.Consultas
                                                  string strVisao)
         {
             string strSQL = "";
-            Joins.Joins j = new Joins.Joins();
+            Joins j = new Joins();
 
             strSQL = j.DefinicaoRecebidasTotalizadores();
             string strLeftJoin = j.LeftJoinOcultaParcelaRecebidasParametroCobranca(blnOcultaParcela, usrLogin);
@@ -333,7 +333,7 @@ namespace Talledex.UAU.ContratosVendas.Consultas
                                                      string notaNum)
         {
             string strSQL = "";
-            Joins.Joins j = new Joins.Joins();
+            Joins j = new Joins();
 
             strSQL = j.DefinicaoRecebidasTotalizadores();
             string strInnerJoin = j.InnerJoinNotas(notaEmpresa, notaObra, notaVenda, notaNum);
@@ -368,7 +368,7 @@ namespace Talledex.UAU.ContratosVendas.Consultas
                                                   int option)
         {
             string strSQL = "";
-            Joins.Joins j = new Joins.Joins();
+            Joins j = new Joins();
 
             strSQL = j.DefinicaoRecebidasTotalizadores();
             string strInnerJoin = j.LeftJoinOcultaParcelaRecebidasParametroCobranca(blnOcultaParcela,
@@ -402,7 +402,7 @@ namespace Talledex.UAU.ContratosVendas.Consultas
                                                        string strTipoParcelas)
         {
             string strSQL = "";
-            Joins.Joins j = new Joins.Joins();
+            Joins j = new Joins();
 
             strSQL = j.DefinicaoRecebidasTotalizadores();
             string strInnerJoin = j.LeftJoinOcultaParcelaRecebidasParametroCobranca(blnOcultaParcela,
@@ -440,7 +440,7 @@ namespace Talledex.UAU.ContratosVendas.Consultas
                                                             int option)
         {
             string strSQL = "";
-            Joins.Joins j = new Joins.Joins();
+            Joins j = new Joins();
 
             strSQL = j.DefinicaoRecebidasTotalizadores();
             string strInnerJoin = j.InnerJoinNotas(notaEmpresa, notaObra, notaVenda, notaNum);
@@ -477,7 +477,7 @@ namespace Talledex.UAU.ContratosVendas.Consultas
                                                                  string strTipoParcelas)
         {
             string strSQL = "";
-            Joins.Joins j = new Joins.Joins();
+            Joins j = new Joins();
 
             strSQL = j.DefinicaoRecebidasTotalizadores();
             string strInnerJoin = j.InnerJoinNotas(notaEmpresa, notaObra, notaVenda, notaNum);
@@ -513,7 +513,7 @@ namespace Talledex.UAU.ContratosVendas.Consultas
                                                               string strTipoParcelas)
         {
             string strSQL = "";
-            Joins.Joins j = new Joins.Joins();
+            Joins j = new Joins();
 
             strSQL = j.DefinicaoRecebidasTotalizadores();
             string strInnerJoin = j.LeftJoinOcultaParcelaRecebidasParametroCobranca(blnOcultaParcela,
@@ -554,7 +554,7 @@ namespace Talledex.UAU.ContratosVendas.Consultas
                                                     int option)
         {
             string strSQL = "";
-            Joins.Joins j = new Joins.Joins();
+            Joins j = new Joins();
 
             strSQL = j.DefinicaoRecebidasTotalizadores();
             string strInnerJoin = j.InnerJoinNotas(notaEmpresa, notaObra, notaVenda, notaNum);

@@ -1,3 +1,5 @@
+using IParcelas = Talledex.UAU.Dal.Interfaces.Entity.IParcelas;
+using IParcelasMeioRecebimento = Talledex.UAU.Dal.Interfaces.Entity.IParcelasMeioRecebimento;
 using Talledex.UAU.ContratosVendas.Interfaces.TiposParcelas;
 using Talledex.UAU.Dal.Contracts;
 using Talledex.UAU.Dal.Contracts.Services;

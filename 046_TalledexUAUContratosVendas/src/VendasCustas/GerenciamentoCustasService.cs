@@ -9,7 +9,7 @@ using Talledex.UAU.ContratosVendas.Manutencao.Renegociacao;
 using Talledex.UAU.ContratosVendas.Proxy;
 using Talledex.UAU.Dal.Contracts.Services;
 using Talledex.UAU.Helpers.Sistema;
-using Talledex.UAU.Helpers.Sistema.UAUInfra;
+using static Talledex.UAU.Helpers.Sistema.UAUInfra;
 
 namespace Talledex.UAU.ContratosVendas.VendasCustas
 {
@@ -104,7 +104,7 @@ namespace Talledex.UAU.ContratosVendas.VendasCustas
             
             // The permission message is passed back to the caller whether or not the check
             // succeeds.
-            if (UAUPermissao.ValidarPermissaoSemAlerta(empresa, obra, PROGRAMA_PERMISSAO, permissao, ref msgRetorno) == false)
+            if (UAUPermissao.ValidarPermissaoSemAlerta(empresa, obra, PROGRAMA_PERMISSAO, permissao, out msgRetorno) == false)
             {
                 mensagemRetorno = msgRetorno;
                 return false;

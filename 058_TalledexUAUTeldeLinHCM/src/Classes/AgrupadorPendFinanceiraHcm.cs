@@ -132,17 +132,17 @@ namespace Talledex.UAU.TeldeLin.HCM.Classes
     {
       switch (tipoData)
       {
-        case IntegracaoHCMConfig.EnumTipoDataPagamento.VENCIMENTO:
+        case IntegracaoHCMConfig.EnumTipoDataPagamento.VENCIMENTO_TITULO:
           return pendencia.VncTit_pfh;
-        case IntegracaoHCMConfig.EnumTipoDataPagamento.INICIO_PERIODO_AQUISITIVO:
+        case IntegracaoHCMConfig.EnumTipoDataPagamento.PERIODO_AQUISITIVO_FERIAS:
           return pendencia.IniPer_pfh;
         case IntegracaoHCMConfig.EnumTipoDataPagamento.INICIO_FERIAS:
           return pendencia.IniFer_pfh;
-        case IntegracaoHCMConfig.EnumTipoDataPagamento.ENTRADA:
+        case IntegracaoHCMConfig.EnumTipoDataPagamento.DATA_ENTRADA:
           return pendencia.DatEnt_pfh;
-        case IntegracaoHCMConfig.EnumTipoDataPagamento.EMISSAO:
+        case IntegracaoHCMConfig.EnumTipoDataPagamento.DATA_EMISSAO:
           return pendencia.DatEmi_pfh;
-        case IntegracaoHCMConfig.EnumTipoDataPagamento.DEMISSAO:
+        case IntegracaoHCMConfig.EnumTipoDataPagamento.DATA_DEMISSAO:
           return pendencia.DatDem_pfh;
         default:
           return default;
@@ -157,17 +157,17 @@ namespace Talledex.UAU.TeldeLin.HCM.Classes
     {
       switch (tipoData)
       {
-        case IntegracaoHCMConfig.EnumTipoDataPagamento.VENCIMENTO:
+        case IntegracaoHCMConfig.EnumTipoDataPagamento.VENCIMENTO_TITULO:
           return PossuiRateio & consideraRateio ? GetRateio().VncTit_pfhr : Pendencia.VncTit_pfh;
-        case IntegracaoHCMConfig.EnumTipoDataPagamento.INICIO_PERIODO_AQUISITIVO:
+        case IntegracaoHCMConfig.EnumTipoDataPagamento.PERIODO_AQUISITIVO_FERIAS:
           return PossuiRateio & consideraRateio ? GetRateio().IniPer_pfhr : Pendencia.IniPer_pfh;
         case IntegracaoHCMConfig.EnumTipoDataPagamento.INICIO_FERIAS:
           return PossuiRateio & consideraRateio ? GetRateio().IniFer_pfhr : Pendencia.IniFer_pfh;
-        case IntegracaoHCMConfig.EnumTipoDataPagamento.ENTRADA:
+        case IntegracaoHCMConfig.EnumTipoDataPagamento.DATA_ENTRADA:
           return PossuiRateio & consideraRateio ? GetRateio().DatEnt_pfhr : Pendencia.DatEnt_pfh;
-        case IntegracaoHCMConfig.EnumTipoDataPagamento.EMISSAO:
+        case IntegracaoHCMConfig.EnumTipoDataPagamento.DATA_EMISSAO:
           return PossuiRateio & consideraRateio ? GetRateio().DatEmi_pfhr : Pendencia.DatEmi_pfh;
-        case IntegracaoHCMConfig.EnumTipoDataPagamento.DEMISSAO:
+        case IntegracaoHCMConfig.EnumTipoDataPagamento.DATA_DEMISSAO:
           return PossuiRateio & consideraRateio ? GetRateio().DatDem_pfhr : Pendencia.DatDem_pfh;
         default:
           return default;

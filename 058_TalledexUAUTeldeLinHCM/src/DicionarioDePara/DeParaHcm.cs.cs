@@ -24,15 +24,15 @@ namespace Talledex.UAU.TeldeLin.HCM.DicionarioDePara
 
             hcmParaUau.Map(pessoa, "Nome_pes", hcmCampos.Nome);
             hcmParaUau.Map(pessoa, "Cpf_pes", hcmCampos.Cpf);
-            // Date columns pass isDateTime "DATE" and audit timestamps pass "DATETIME". Changing
+            // Date columns pass tipoValor "DATE" and audit timestamps pass "DATETIME". Changing
             // the tag changes how DeHcmParaUau formats the value for the column.
-            hcmParaUau.Map(pessoa, "Dtnasc_pes", hcmCampos.DataNascimento, isDateTime: "DATE");
+            hcmParaUau.Map(pessoa, "Dtnasc_pes", hcmCampos.DataNascimento, tipoValor: "DATE");
             hcmParaUau.Map(pessoa, "Email_pes", hcmCampos.EmailParticular);
             hcmParaUau.Map(pessoa, "NomeFant_Pes", hcmCampos.Apelido);
             hcmParaUau.Map(pessoa, "Cod_pes", "Cod_pes");
             hcmParaUau.Map(pessoa, "Tipo_pes", "Tipo_pes");
-            hcmParaUau.Map(pessoa, "Dtcad_pes", "Dtcad_pes", isDateTime: "DATETIME");
-            hcmParaUau.Map(pessoa, "DataAlt_pes", "DataAlt_pes", isDateTime: "DATETIME");
+            hcmParaUau.Map(pessoa, "Dtcad_pes", "Dtcad_pes", tipoValor: "DATETIME");
+            hcmParaUau.Map(pessoa, "DataAlt_pes", "DataAlt_pes", tipoValor: "DATETIME");
             hcmParaUau.Map(pessoa, "IntExt_pes", "IntExt_pes");
             hcmParaUau.Map(pessoa, "UsrCad_pes", "UsrCad_pes");
             hcmParaUau.Map(pessoa, "UsrAlt_pes", "UsrAlt_pes");
@@ -53,7 +53,7 @@ namespace Talledex.UAU.TeldeLin.HCM.DicionarioDePara
 
             hcmParaUau.Map(pessoa, "Nome_pes", hcmCampos.Nome);
             hcmParaUau.Map(pessoa, "Cpf_pes", hcmCampos.Cpf);
-            hcmParaUau.Map(pessoa, "Dtnasc_pes", hcmCampos.DataNascimento, isDateTime: "DATE");
+            hcmParaUau.Map(pessoa, "Dtnasc_pes", hcmCampos.DataNascimento, tipoValor: "DATE");
             // For dependents, NomeFant_Pes is filled from Nome, since there is no Apelido mapping
             // as there is for employees.
             hcmParaUau.Map(pessoa, "NomeFant_Pes", hcmCampos.Nome);
@@ -62,8 +62,8 @@ namespace Talledex.UAU.TeldeLin.HCM.DicionarioDePara
             // Dependents take their registration and change dates from the shared "DataAtual" key.
             // Their users come from "UsrINTEGRACAO", not from their own Dtcad_pes or UsrCad_pes
             // keys as the employee mapping does.
-            hcmParaUau.Map(pessoa, "Dtcad_pes", "DataAtual", isDateTime: "DATETIME");
-            hcmParaUau.Map(pessoa, "DataAlt_pes", "DataAtual", isDateTime: "DATETIME");
+            hcmParaUau.Map(pessoa, "Dtcad_pes", "DataAtual", tipoValor: "DATETIME");
+            hcmParaUau.Map(pessoa, "DataAlt_pes", "DataAtual", tipoValor: "DATETIME");
             hcmParaUau.Map(pessoa, "IntExt_pes", "IntExt_pes");
             hcmParaUau.Map(pessoa, "UsrCad_pes", "UsrINTEGRACAO");
             hcmParaUau.Map(pessoa, "UsrAlt_pes", "UsrINTEGRACAO");
@@ -96,8 +96,8 @@ namespace Talledex.UAU.TeldeLin.HCM.DicionarioDePara
             hcmParaUau.Map(dependente, "LivroNasc_Dep", hcmCampos.LivroCertidao);
             hcmParaUau.Map(dependente, "FolhaNasc_Dep", hcmCampos.NumFolha);
             hcmParaUau.Map(dependente, "TermoNasc_Dep", hcmCampos.NumRegistro);
-            hcmParaUau.Map(dependente, "DataInicio_Dep", "DataAtual", isDateTime: "DATETIME");
-            hcmParaUau.Map(dependente, "DataAlt_Dep", "DataAtual", isDateTime: "DATETIME");
+            hcmParaUau.Map(dependente, "DataInicio_Dep", "DataAtual", tipoValor: "DATETIME");
+            hcmParaUau.Map(dependente, "DataAlt_Dep", "DataAtual", tipoValor: "DATETIME");
         }
 
         #endregion
@@ -117,16 +117,16 @@ namespace Talledex.UAU.TeldeLin.HCM.DicionarioDePara
             // Every child table takes the person key from the same "Cod_pes" source key. These
             // mappings depend on the Pessoas record already having produced that code.
             hcmParaUau.Map(telefone, "Pes_tel", "Cod_pes");
-            // With existente true, the number and the area code are marked buscarPK. Together with
+            // With existente true, the number and the area code are marked campoChave. Together with
             // Pes_tel they locate the PesTel row to update. Changing which columns carry this flag
             // changes how an existing phone is matched.
-            hcmParaUau.Map(telefone, "Fone_tel", hcmCampos.NumeroTelefone, buscarPK: existente);
-            hcmParaUau.Map(telefone, "Ddd_tel", hcmCampos.DDDTelefone, buscarPK: existente);
+            hcmParaUau.Map(telefone, "Fone_tel", hcmCampos.NumeroTelefone, campoChave: existente);
+            hcmParaUau.Map(telefone, "Ddd_tel", hcmCampos.DDDTelefone, campoChave: existente);
             hcmParaUau.Map(telefone, "Ram_tel", hcmCampos.RamalTelefone);
             hcmParaUau.Map(telefone, "Tipo_tel", "Tipo_tel");
             // The fifth argument is !existente. A new phone registers Principal_tel under that
             // flag, while an existing one passes false. Only Fone_tel and Ddd_tel are flagged
-            // buscarPK, so they are the columns used to find the existing row.
+            // campoChave, so they are the columns used to find the existing row.
             hcmParaUau.Map(telefone, "Principal_tel", "Principal_tel", default, "", !existente);
         }
 
@@ -141,8 +141,8 @@ namespace Talledex.UAU.TeldeLin.HCM.DicionarioDePara
             string telefone = "PesTel";
 
             hcmParaUau.Map(telefone, "Pes_tel", "Cod_pes");
-            hcmParaUau.Map(telefone, "Fone_tel", hcmCampos.NumeroTelefone2, buscarPK: existente);
-            hcmParaUau.Map(telefone, "Ddd_tel", hcmCampos.DDDTelefone2, buscarPK: existente);
+            hcmParaUau.Map(telefone, "Fone_tel", hcmCampos.NumeroTelefone2, campoChave: existente);
+            hcmParaUau.Map(telefone, "Ddd_tel", hcmCampos.DDDTelefone2, campoChave: existente);
             hcmParaUau.Map(telefone, "Ram_tel", hcmCampos.RamalTelefone2);
             hcmParaUau.Map(telefone, "Tipo_tel", "Tipo_tel");
             // The second phone reads its principal flag from the source key "Principal_tel1", not
@@ -162,8 +162,8 @@ namespace Talledex.UAU.TeldeLin.HCM.DicionarioDePara
             string telefone = "PesTel";
 
             hcmParaUau.Map(telefone, "Pes_tel", "Cod_pes");
-            hcmParaUau.Map(telefone, "Fone_tel", hcmCampos.NumeroTelefone, buscarPK: existente);
-            hcmParaUau.Map(telefone, "Ddd_tel", hcmCampos.DDDTelefone, buscarPK: existente);
+            hcmParaUau.Map(telefone, "Fone_tel", hcmCampos.NumeroTelefone, campoChave: existente);
+            hcmParaUau.Map(telefone, "Ddd_tel", hcmCampos.DDDTelefone, campoChave: existente);
             hcmParaUau.Map(telefone, "Tipo_tel", "Tipo_tel");
             // This is the same !existente switch as the employee phone. Dependents have no Ram_tel
             // mapping, so no extension number is sent for them.
@@ -236,17 +236,17 @@ namespace Talledex.UAU.TeldeLin.HCM.DicionarioDePara
             string banco = "PesBanco";
 
             hcmParaUau.Map(banco, "Pes_pcb", "Cod_pes");
-            // With existente true, the bank, branch and account (Conta_pcb) are marked buscarPK
+            // With existente true, the bank, branch and account (Conta_pcb) are marked campoChave
             // and identify the existing PesBanco row. With false, all three are mapped as plain
             // values.
-            hcmParaUau.Map(banco, "Banco_pcb", hcmCampos.CodBanco, buscarPK: existente);
-            hcmParaUau.Map(banco, "Agencia_pcb", hcmCampos.AgenciaBanco, buscarPK: existente);
+            hcmParaUau.Map(banco, "Banco_pcb", hcmCampos.CodBanco, campoChave: existente);
+            hcmParaUau.Map(banco, "Agencia_pcb", hcmCampos.AgenciaBanco, campoChave: existente);
             hcmParaUau.Map(banco, "TipoConta_pcb", hcmCampos.TipoContaBanco);
             // This is a second mapping onto TipoConta_pcb, right after the one from
             // hcmCampos.TipoContaBanco. Both stay registered in this order. Removing either one or
             // swapping them changes what DeHcmParaUau receives for this column.
             hcmParaUau.Map(banco, "TipoConta_pcb", "TIPBAN");
-            hcmParaUau.Map(banco, "Conta_pcb", "Conta_pcb", buscarPK: existente);
+            hcmParaUau.Map(banco, "Conta_pcb", "Conta_pcb", campoChave: existente);
             hcmParaUau.Map(banco, "Padrao_pcb", "Padrao_pcb");
             hcmParaUau.Map(banco, "DebitoAutomatico_pcb", "DebitoAutomatico_pcb");
         }
@@ -262,13 +262,13 @@ namespace Talledex.UAU.TeldeLin.HCM.DicionarioDePara
             string banco = "PesBanco";
 
             hcmParaUau.Map(banco, "Pes_pcb", "Cod_pes");
-            hcmParaUau.Map(banco, "Banco_pcb", hcmCampos.CodBanco, buscarPK: existente);
-            hcmParaUau.Map(banco, "Agencia_pcb", hcmCampos.AgenciaBanco, buscarPK: existente);
+            hcmParaUau.Map(banco, "Banco_pcb", hcmCampos.CodBanco, campoChave: existente);
+            hcmParaUau.Map(banco, "Agencia_pcb", hcmCampos.AgenciaBanco, campoChave: existente);
             hcmParaUau.Map(banco, "TipoConta_pcb", hcmCampos.TipoContaBanco);
             // This is the same double mapping of TipoConta_pcb as in ConfigurePesBanco. Keep the
             // two methods in step so employees and dependents send the account type the same way.
             hcmParaUau.Map(banco, "TipoConta_pcb", "TIPBAN");
-            hcmParaUau.Map(banco, "Conta_pcb", "Conta_pcb", buscarPK: existente);
+            hcmParaUau.Map(banco, "Conta_pcb", "Conta_pcb", campoChave: existente);
             hcmParaUau.Map(banco, "Padrao_pcb", "Padrao_pcb");
             hcmParaUau.Map(banco, "DebitoAutomatico_pcb", "DebitoAutomatico_pcb");
         }
@@ -287,14 +287,14 @@ namespace Talledex.UAU.TeldeLin.HCM.DicionarioDePara
             string chavePix = "PessoaChavePix";
 
             hcmParaUau.Map(chavePix, "CodPes_pespix", "Cod_pes");
-            // Only the key type is marked buscarPK here, and the flag is set even though this
+            // Only the key type is marked campoChave here, and the flag is set even though this
             // method has no existente parameter. Together with CodPes_pespix, one row per person
             // and key type is looked up. A second key of the same type goes to that same row.
-            hcmParaUau.Map(chavePix, "TipoChave_pespix", hcmCampos.TipoChavePix, buscarPK: true);
+            hcmParaUau.Map(chavePix, "TipoChave_pespix", hcmCampos.TipoChavePix, campoChave: true);
             hcmParaUau.Map(chavePix, "Chave_pespix", hcmCampos.ChavePix);
 
             //Parâmetros de Audit
-            hcmParaUau.Map(chavePix, "DataCad_pespix", "DataCad_pespix", isDateTime: "DATETIME");
+            hcmParaUau.Map(chavePix, "DataCad_pespix", "DataCad_pespix", tipoValor: "DATETIME");
             hcmParaUau.Map(chavePix, "UsrCad_pespix", "UsrCad_pespix");
 
             //Parâmetros de detauClassPessoasPix
@@ -312,13 +312,13 @@ namespace Talledex.UAU.TeldeLin.HCM.DicionarioDePara
             string chavePix = "PessoaChavePix";
 
             hcmParaUau.Map(chavePix, "CodPes_pespix", "Cod_pes");
-            // This is the same buscarPK rule on the key type as ConfigureChavePix. Dependents and
+            // This is the same campoChave rule on the key type as ConfigureChavePix. Dependents and
             // employees match keys the same way.
-            hcmParaUau.Map(chavePix, "TipoChave_pespix", hcmCampos.TipoChavePix, buscarPK: true);
+            hcmParaUau.Map(chavePix, "TipoChave_pespix", hcmCampos.TipoChavePix, campoChave: true);
             hcmParaUau.Map(chavePix, "Chave_pespix", hcmCampos.ChavePix);
 
             //Parâmetros de Audit
-            hcmParaUau.Map(chavePix, "DataCad_pespix", "DataCad_pespix", isDateTime: "DATETIME");
+            hcmParaUau.Map(chavePix, "DataCad_pespix", "DataCad_pespix", tipoValor: "DATETIME");
             hcmParaUau.Map(chavePix, "UsrCad_pespix", "UsrCad_pespix");
 
             //Parâmetros de detauClassPessoasPix
@@ -394,16 +394,16 @@ namespace Talledex.UAU.TeldeLin.HCM.DicionarioDePara
             var hcmCampos = new PendenciaFinanceiraHcm(true);
             string table = "PendenciaFinanceiraHCM";
 
-            // Num_pfh is flagged notIntegration. It is kept in the map but excluded from the
+            // Num_pfh is flagged isAutoIncrement. It is kept in the map but excluded from the
             // integration values, and so is never set from the HCM record.
-            hcmParaUau.Map(table, "Num_pfh", "Num_pfh", notIntegration: true);
+            hcmParaUau.Map(table, "Num_pfh", "Num_pfh", isAutoIncrement: true);
             // NumIefh_pfh and the Empresa_pfh code come from fixed source keys, not from the HCM
             // record. The caller must supply them alongside the HCM fields.
             hcmParaUau.Map(table, "NumIefh_pfh", "NumIefh_pfh");
             hcmParaUau.Map(table, "EmpresaHCM_pfh", hcmCampos.NumeroEmpresa);
             hcmParaUau.Map(table, "FilialHCM_pfh", hcmCampos.CodigoFilial);
             hcmParaUau.Map(table, "Empresa_pfh", "Empresa_pfh");
-            // DhiPen_pfh has no isDateTime tag, unlike VncTit_pfh and the other dates in this
+            // DhiPen_pfh has no tipoValor tag, unlike VncTit_pfh and the other dates in this
             // table, so it is passed without date formatting. The rateio table does the same.
             hcmParaUau.Map(table, "DhiPen_pfh", hcmCampos.DataInclusaoPendencia);
             hcmParaUau.Map(table, "TipTit_pfh", hcmCampos.TipoTitulo);
@@ -412,15 +412,15 @@ namespace Talledex.UAU.TeldeLin.HCM.DicionarioDePara
             hcmParaUau.Map(table, "CodCif_pfh", hcmCampos.CodigoIntegracaoFinanceira);
             hcmParaUau.Map(table, "CodTrs_pfh", hcmCampos.CodigoTransacao);
             hcmParaUau.Map(table, "SerNfi_pfh", hcmCampos.SerieNotaFiscalErp);
-            hcmParaUau.Map(table, "VncTit_pfh", hcmCampos.VencimentoTitulo, isDateTime: "DATE");
+            hcmParaUau.Map(table, "VncTit_pfh", hcmCampos.VencimentoTitulo, tipoValor: "DATE");
             hcmParaUau.Map(table, "ValTit_pfh", hcmCampos.ValorTitulo);
             hcmParaUau.Map(table, "TipCol_pfh", hcmCampos.TipoColaborador);
             hcmParaUau.Map(table, "NumCad_pfh", hcmCampos.CadastroColaboradorTerceiro);
             hcmParaUau.Map(table, "CodCal_pfh", hcmCampos.CodigoCalculo);
             hcmParaUau.Map(table, "TipCal_pfh", hcmCampos.TipoCalculo);
-            hcmParaUau.Map(table, "IniPer_pfh", hcmCampos.DataInicioPeriodo, isDateTime: "DATE");
-            hcmParaUau.Map(table, "IniFer_pfh", hcmCampos.DataInicioFerias, isDateTime: "DATE");
-            hcmParaUau.Map(table, "DatDem_pfh", hcmCampos.DataDemissao, isDateTime: "DATE");
+            hcmParaUau.Map(table, "IniPer_pfh", hcmCampos.DataInicioPeriodo, tipoValor: "DATE");
+            hcmParaUau.Map(table, "IniFer_pfh", hcmCampos.DataInicioFerias, tipoValor: "DATE");
+            hcmParaUau.Map(table, "DatDem_pfh", hcmCampos.DataDemissao, tipoValor: "DATE");
             hcmParaUau.Map(table, "CodDep_pfh", hcmCampos.CodigoDependente);
             hcmParaUau.Map(table, "CodSin_pfh", hcmCampos.CodigoSindicato);
             hcmParaUau.Map(table, "RatGps_pfh", hcmCampos.CodigoRateio);
@@ -434,8 +434,8 @@ namespace Talledex.UAU.TeldeLin.HCM.DicionarioDePara
             hcmParaUau.Map(table, "CodRat_pfh", hcmCampos.CodigoRateioCentroCusto);
             hcmParaUau.Map(table, "OriGps_pfh", hcmCampos.CodigoOrigem);
             hcmParaUau.Map(table, "CodOem_pfh", hcmCampos.CodigoOutraEmpresa);
-            hcmParaUau.Map(table, "DatEnt_pfh", hcmCampos.DataEntradaTitulo, isDateTime: "DATE");
-            hcmParaUau.Map(table, "DatEmi_pfh", hcmCampos.DataEmissaoTitulo, isDateTime: "DATE");
+            hcmParaUau.Map(table, "DatEnt_pfh", hcmCampos.DataEntradaTitulo, tipoValor: "DATE");
+            hcmParaUau.Map(table, "DatEmi_pfh", hcmCampos.DataEmissaoTitulo, tipoValor: "DATE");
             hcmParaUau.Map(table, "ModPag_pfh", hcmCampos.AgruparModoPagamentoSalario);
             hcmParaUau.Map(table, "FilSap_pfh", hcmCampos.FilialErp);
             hcmParaUau.Map(table, "GruCon_pfh", hcmCampos.CodigoGrupoContasReceberPagar);
@@ -448,7 +448,7 @@ namespace Talledex.UAU.TeldeLin.HCM.DicionarioDePara
             hcmParaUau.Map(table, "IdProc_pfh", hcmCampos.IDProcesso);
             hcmParaUau.Map(table, "TipOpe_pfh", hcmCampos.TipoOperacao);
             hcmParaUau.Map(table, "UsrCad_pfh", "UsrCad_pfh");
-            hcmParaUau.Map(table, "DtCad_pfh", "DtCad_pfh", isDateTime: "DATETIME");
+            hcmParaUau.Map(table, "DtCad_pfh", "DtCad_pfh", tipoValor: "DATETIME");
             hcmParaUau.Map(table, "Status_pfh", "Status_pfh");
             hcmParaUau.Map(table, "StatusTituloHCM_pfh", "StatusTituloHCM_pfh");
         }
@@ -462,7 +462,7 @@ namespace Talledex.UAU.TeldeLin.HCM.DicionarioDePara
             var hcmCampos = new PendenciaFinanceiraHcmRateio(true);
             string table = "PendenciaFinanceiraHCMRateio";
 
-            // Num_pfhr is not flagged notIntegration, unlike Num_pfh. NumPfh_pfhr links each cost
+            // Num_pfhr is not flagged isAutoIncrement, unlike Num_pfh. NumPfh_pfhr links each cost
             // split to its parent PendenciaFinanceiraHCM row, so the parent number must be known
             // before the splits are written.
             hcmParaUau.Map(table, "Num_pfhr", "Num_pfhr");
@@ -474,13 +474,13 @@ namespace Talledex.UAU.TeldeLin.HCM.DicionarioDePara
             hcmParaUau.Map(table, "CodCif_pfhr", hcmCampos.CodigoIntegracaoFinanceira);
             hcmParaUau.Map(table, "CodTrs_pfhr", hcmCampos.CodigoTransacao);
             hcmParaUau.Map(table, "SerNfi_pfhr", hcmCampos.SerieNotaFiscalErp);
-            hcmParaUau.Map(table, "VncTit_pfhr", hcmCampos.VencimentoTitulo, isDateTime: "DATE");
+            hcmParaUau.Map(table, "VncTit_pfhr", hcmCampos.VencimentoTitulo, tipoValor: "DATE");
             hcmParaUau.Map(table, "TipCol_pfhr", hcmCampos.TipoColaborador);
             hcmParaUau.Map(table, "NumCad_pfhr", hcmCampos.CadastroColaboradorTerceiro);
             hcmParaUau.Map(table, "CodCal_pfhr", hcmCampos.CodigoCalculo);
-            hcmParaUau.Map(table, "IniPer_pfhr", hcmCampos.DataInicioPeriodo, isDateTime: "DATE");
-            hcmParaUau.Map(table, "IniFer_pfhr", hcmCampos.DataInicioFerias, isDateTime: "DATE");
-            hcmParaUau.Map(table, "DatDem_pfhr", hcmCampos.DataDemissao, isDateTime: "DATE");
+            hcmParaUau.Map(table, "IniPer_pfhr", hcmCampos.DataInicioPeriodo, tipoValor: "DATE");
+            hcmParaUau.Map(table, "IniFer_pfhr", hcmCampos.DataInicioFerias, tipoValor: "DATE");
+            hcmParaUau.Map(table, "DatDem_pfhr", hcmCampos.DataDemissao, tipoValor: "DATE");
             hcmParaUau.Map(table, "CodDep_pfhr", hcmCampos.CodigoDependente);
             hcmParaUau.Map(table, "CodSin_pfhr", hcmCampos.CodigoSindicato);
             hcmParaUau.Map(table, "RatGps_pfhr", hcmCampos.CodigoRateio);
@@ -499,14 +499,14 @@ namespace Talledex.UAU.TeldeLin.HCM.DicionarioDePara
             hcmParaUau.Map(table, "ValRat_pfhr", hcmCampos.ValorRateadoTitulo);
             hcmParaUau.Map(table, "CodOem_pfhr", hcmCampos.CodigoOutraEmpresa);
             hcmParaUau.Map(table, "TipCif_pfhr", hcmCampos.TipoCifInss);
-            hcmParaUau.Map(table, "DatEnt_pfhr", hcmCampos.DataEntradaTitulo, isDateTime: "DATE");
-            hcmParaUau.Map(table, "DatEmi_pfhr", hcmCampos.DataEmissaoTitulo, isDateTime: "DATE");
+            hcmParaUau.Map(table, "DatEnt_pfhr", hcmCampos.DataEntradaTitulo, tipoValor: "DATE");
+            hcmParaUau.Map(table, "DatEmi_pfhr", hcmCampos.DataEmissaoTitulo, tipoValor: "DATE");
             hcmParaUau.Map(table, "ModPag_pfhr", hcmCampos.AgruparModoPagamentoSalario);
             hcmParaUau.Map(table, "FilSap_pfhr", hcmCampos.FilialErp);
             hcmParaUau.Map(table, "CodUsu_pfhr", hcmCampos.Usuario);
             hcmParaUau.Map(table, "NumTit_pfhr", hcmCampos.NumeroTitulo);
             hcmParaUau.Map(table, "UsrCad_pfhr", "UsrCad_pfhr");
-            hcmParaUau.Map(table, "DtCad_pfhr", "DtCad_pfhr", isDateTime: "DATETIME");
+            hcmParaUau.Map(table, "DtCad_pfhr", "DtCad_pfhr", tipoValor: "DATETIME");
             hcmParaUau.Map(table, "Status_pfhr", "Status_pfhr");
         }
 
@@ -550,12 +550,12 @@ namespace Talledex.UAU.TeldeLin.HCM.DicionarioDePara
             var config = new LancFiscalConfig(true);
             string lancFiscal = "LancFiscal";
 
-            // Num_lf is flagged notIntegration, like Num_pfh, so the HCM side never supplies it.
+            // Num_lf is flagged isAutoIncrement, like Num_pfh, so the HCM side never supplies it.
             // IDLanc_lf is a separate column mapped from config.IDLancamento. Keep it distinct
             // from config.IdLancamento, which differs only in case.
-            hcmParaUau.Map(lancFiscal, "Num_lf", config.IdLancamento, notIntegration: true);
+            hcmParaUau.Map(lancFiscal, "Num_lf", config.IdLancamento, isAutoIncrement: true);
             hcmParaUau.Map(lancFiscal, "Empresa_lf", config.Empresa);
-            hcmParaUau.Map(lancFiscal, "Data_lf", config.Data, isDateTime: "DATE");
+            hcmParaUau.Map(lancFiscal, "Data_lf", config.Data, tipoValor: "DATE");
             hcmParaUau.Map(lancFiscal, "Valor_lf", config.Valor);
             hcmParaUau.Map(lancFiscal, "Usr_lf", config.Usuario);
             hcmParaUau.Map(lancFiscal, "Conta_lf", config.Conta);
@@ -565,7 +565,7 @@ namespace Talledex.UAU.TeldeLin.HCM.DicionarioDePara
             hcmParaUau.Map(lancFiscal, "Tipo_lf", config.Tipo);
             hcmParaUau.Map(lancFiscal, "Obra_lf", config.Obra);
             // MesFisc_lf is a date column. The fiscal month is sent as a full DATE value.
-            hcmParaUau.Map(lancFiscal, "MesFisc_lf", config.MesFiscal, isDateTime: "DATE");
+            hcmParaUau.Map(lancFiscal, "MesFisc_lf", config.MesFiscal, tipoValor: "DATE");
             hcmParaUau.Map(lancFiscal, "NumCheque_lf", config.NumeroCheque);
             hcmParaUau.Map(lancFiscal, "TipoProc_lf", config.TipoProcesso);
             hcmParaUau.Map(lancFiscal, "CategMovFin_Lf", config.CategoriaMovimentoFinanceiro);
@@ -576,7 +576,7 @@ namespace Talledex.UAU.TeldeLin.HCM.DicionarioDePara
             hcmParaUau.Map(lancFiscal, "Historico_lf", config.Historico);
             hcmParaUau.Map(lancFiscal, "NumMsc_lf", config.NumeroMsc);
             hcmParaUau.Map(lancFiscal, "EmpresaInvestida_lf", config.EmpresaInvestida);
-            hcmParaUau.Map(lancFiscal, "DataCad_lf", config.DataCadastro, isDateTime: "DATETIME");
+            hcmParaUau.Map(lancFiscal, "DataCad_lf", config.DataCadastro, tipoValor: "DATETIME");
         }
 
         #endregion

@@ -126,6 +126,18 @@ namespace Talledex.UAU.TeldeLin.HCM.DicionarioDePara
             get => upper ? CHVPIX.ToUpperInvariant() : CHVPIX;
         }
 
+        /// <summary>Field names of a PIX entry: its key value and key type.</summary>
+        public string[] ChavePIX_Valor_Tipo
+        {
+            get => new[] { ChavePix, TipoChavePix };
+        }
+
+        /// <summary>Field names of a bank account entry: bank, agency, account type, number and check digit.</summary>
+        public string[] ChaveContaBanco_Valor_Agencia
+        {
+            get => new[] { CodBanco, AgenciaBanco, TipoContaBanco, ContaBanco, DigitoContaBanco };
+        }
+
         public abstract string Cep { get; }
 
         public string CodCidade

@@ -30,7 +30,7 @@ namespace Talledex.UAU.TeldeLin.HCM.Interfaces
     /// <summary>
     /// Each tuple marks a title as confirmed, with its due date and date type.
     /// </summary>
-    void SetTituloConfirmado(IEnumerable<(string key, int num_pfh, DateTime dataVencimento, string tipoData, bool tituloConfirmado)> itens);
+    void SetTituloConfirmado(IEnumerable<(string numTitulo, int empFil, DateTime numTituloDat, string numSeqTit, bool isBaixado)> itens);
     IEnumerable<IPendenciaFinanceiraHCM> ObtemPendenciasEmpHCMTitulo(string key);
     IEnumerable<IPendenciaFinanceiraHCM> ObtemPendenciasHCMTituloGeral();
   }

@@ -235,13 +235,13 @@ namespace Talledex.UAU.TeldeLin.Senior.PendenciasHCM
         public string mensagem { get; set; }
 
         [System.Xml.Serialization.XmlElement("resultado", Form = System.Xml.Schema.XmlSchemaForm.Unqualified)]
-        public integracoesConsultarTabelasOutOcorrenciaResultado[] resultado { get; set; }
+        public CampoRetorno[] resultado { get; set; }
     }
 
     [System.CodeDom.Compiler.GeneratedCode("System.Xml", "4.8.9032.0")]
     [System.Serializable]
     [System.Xml.Serialization.XmlType(Namespace = "http://services.senior.com.br")]
-    public partial class integracoesConsultarTabelasOutOcorrenciaResultado
+    public partial class CampoRetorno
     {
         [System.Xml.Serialization.XmlElement("campo", Form = System.Xml.Schema.XmlSchemaForm.Unqualified)]
         public integracoesConsultarTabelasOutOcorrenciaResultadoCampo[] campo { get; set; }

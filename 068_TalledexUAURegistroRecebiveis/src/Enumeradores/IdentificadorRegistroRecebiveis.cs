@@ -10,6 +10,10 @@ namespace Talledex.UAU.RegistroRecebiveis.Enumeradores
 		/// Values appear to be stored with logged events, so existing numbers should not be
 		/// renumbered or reused.
 		/// </summary>
+		/// <summary>No event code: the transmissions start with it and keep it when the kind of
+		/// operation has none.</summary>
+		Nenhum = 0,
+
 		DomicilioCriacaoSucesso = 1,
 		DomicilioCriacaoFalha = 2,
 		DomicilioAtualizacaoSucesso = 3,

@@ -16,6 +16,15 @@ namespace Talledex.UAU.RegistroRecebiveis.Enumeradores
 		RecebimentoParcial = 8,
 		ParcelasVencidas = 9,
 		AlteracaoParametro = 10,
-		Renegociacao = 11
+		Renegociacao = 11,
+
+		/// <summary>
+		/// No operation given: the default of the transmissions whose caller names none; their
+		/// logs carry no kind, and no event code is chosen for them.
+		/// </summary>
+		Controle = 0,
+
+		/// <summary>A first sending, which is a creation.</summary>
+		Envio = Criacao
 	}
 }

@@ -53,7 +53,7 @@ namespace Talledex.UAU.RegistroRecebiveis.Interfaces
 		/// <summary>
 		/// Returns the calculation result and reports problems through mensagens.
 		/// </summary>
-		string CalcularDadosCerc(string mapProjeto, out string[] mensagens, bool valorPresente);
+		string CalcularDadosCerc(string mapProjeto, out string[] mensagens, bool valorPresente = false);
 		/// <summary>
 		/// novoRegistro separates a first transmission from a resend; IResultValue carries the
 		/// result along with any failure.

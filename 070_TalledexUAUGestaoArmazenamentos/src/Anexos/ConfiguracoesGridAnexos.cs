@@ -11,8 +11,10 @@ namespace Talledex.UAU.GestaoArmazenamentos.Anexos
     using Talledex.UAU.Helpers.Extensoes;
     using Talledex.UAU.Helpers.Sistema;
     using static Talledex.UAU.Helpers.Sistema.UAUInfra;
+#if false // UAUInfra is a class here, so these imports name nothing; nothing of theirs is used
     using Talledex.UAU.Helpers.Sistema.UAUInfra.Consulta;
     using Talledex.UAU.Helpers.Sistema.UAUInfra.Core;
+#endif
     using Talledex.UAU.Injector.Clientes;
     using Talledex.UAU.Repositorio;
     using System;
@@ -1387,7 +1389,7 @@ namespace Talledex.UAU.GestaoArmazenamentos.Anexos
         {
             message = string.Empty;
             // Permission is checked before any database access. The message explains the denial.
-            if (!UAUPermissao.ValidarPermissaoSemAlerta("GEARQUIVOS", PermissaoAcesso.Excluir, ref message))
+            if (!UAUPermissao.ValidarPermissaoSemAlerta("GEARQUIVOS", PermissaoAcesso.Excluir, out message))
             {
                 return false;
             }
@@ -1437,7 +1439,7 @@ namespace Talledex.UAU.GestaoArmazenamentos.Anexos
         public bool GravarConfiguracaoDefinicaoConsulta(IDTOConfiguracaoDefinicao value, out string message)
         {
             message = string.Empty;
-            if (!UAUPermissao.ValidarPermissaoSemAlerta("GEARQUIVOS", PermissaoAcesso.Gravar, ref message))
+            if (!UAUPermissao.ValidarPermissaoSemAlerta("GEARQUIVOS", PermissaoAcesso.Gravar, out message))
             {
                 return false;
             }

@@ -1480,7 +1480,7 @@ namespace Talledex.UAU.GestaoArmazenamentos.Anexos
             IDTOIntegracaoArmazenamento[] integracoes = this.ObterTodasIntegracoesArmazenamentoBasico();
             // The local integration is always resolved first, so it can be returned as the
             // fallback and handed out through configLocal.
-            IDTOIntegracaoArmazenamento integracao = integracoes.Where(x => x.Nome_int == IntegracaoTipos.GetNome_int().AnexoLocal).FirstOrDefault();
+            IDTOIntegracaoArmazenamento integracao = integracoes.Where(x => x.Nome_int == Dal.Contracts.Services.IntegracaoTipos.GetNome_int().AnexoLocal).FirstOrDefault();
 
             configLocal = this.IntegracaoOrigem(integracao.Origem_arq) as IConfiguracoesLocal;
 
@@ -1785,7 +1785,7 @@ namespace Talledex.UAU.GestaoArmazenamentos.Anexos
         {
             string mensagemTemp = string.Empty;
 
-            if (!UAUPermissao.ValidarPermissaoSemAlerta(PROGRAMA_PERMISSAO, permissao, ref mensagemTemp))
+            if (!UAUPermissao.ValidarPermissaoSemAlerta(PROGRAMA_PERMISSAO, permissao, out mensagemTemp))
             {
                 mensagemRetorno = mensagemTemp;
                 return false;

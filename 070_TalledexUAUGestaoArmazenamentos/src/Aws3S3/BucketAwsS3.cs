@@ -126,19 +126,19 @@ namespace Talledex.UAU.GestaoArmazenamentos.Aws3S3
             {
                 s3Client = CriarInstanciaS3Client(awsKey, awsSecret);
                 // A bucket that does not exist still counts as success.
-                if (AmazonS3Util.DoesS3BucketExist(nome, s3Client))
+                if (AmazonS3Util.DoesS3BucketExist(s3Client, nome))
                 {
                     // ListObjects returns one page, so only those keys are deleted; DeleteBucket
                     // then fails on a non-empty bucket and the method returns false.
-                    using (var s = s3Client.ListObjects(new ListObjectsRequest().WithBucketName(nome)))
+                    var s = s3Client.ListObjects(new ListObjectsRequest().WithBucketName(nome));
                     {
                         //Caso haja algum objeto dentro do bucket é necessário excluir todos antes de deletar o bucket
                         if (s.S3Objects.Count > 0)
                         {
                             var _LObjetos = s.S3Objects
-                                            .Select(obj => new KeyVersion(obj.Key)).ToList();
+                                            .Select(obj => new KeyVersion { Key = obj.Key }).ToList();
 
-                            var _LDeleteObjetoRequest = new DeleteObjectsRequest() { BucketName = nome, Keys = _LObjetos };
+                            var _LDeleteObjetoRequest = new DeleteObjectsRequest() { BucketName = nome, Objects = _LObjetos };
                             s3Client.DeleteObjects(_LDeleteObjetoRequest);
                         }
 

@@ -229,7 +229,7 @@ namespace Talledex.UAU.GestaoArmazenamentos.CategoriasGrupos
                     string mensagem = string.Empty;
                     // The ref overload fills mensagem with the denial text, which is then shown to
                     // the caller.
-                    var isValid = UAUPermissao.ValidarPermissaoSemAlerta(RegrasAnexos.PROGRAMA_PERMISSAO, PermissaoAcesso.Deletar, ref mensagem);
+                    var isValid = UAUPermissao.ValidarPermissaoSemAlerta(RegrasAnexos.PROGRAMA_PERMISSAO, PermissaoAcesso.Deletar, out mensagem);
                     if (!isValid)
                     {
                         resulta.AddResultValid(false);
@@ -286,7 +286,7 @@ namespace Talledex.UAU.GestaoArmazenamentos.CategoriasGrupos
                 string mensagem = string.Empty;
                 try
                 {
-                    var isValid = UAUPermissao.ValidarPermissaoSemAlerta(RegrasAnexos.PROGRAMA_PERMISSAO, PermissaoAcesso.Deletar, ref mensagem);
+                    var isValid = UAUPermissao.ValidarPermissaoSemAlerta(RegrasAnexos.PROGRAMA_PERMISSAO, PermissaoAcesso.Deletar, out mensagem);
                     if (!isValid)
                     {
                         resulta.AddResultValid(false);

@@ -482,7 +482,7 @@ namespace Talledex.UAU.GestaoArmazenamentos.Configuracoes
         {
             // Without GEARQUIVOS insert permission nothing is written and false is returned, with
             // no message.
-            if (!Talledex.UAU.Helpers.Sistema.UAUInfra.UAUPermissao.ValidarPermissaoSemAlerta("GEARQUIVOS", Talledex.UAU.Helpers.Sistema.PermissaoAcesso.INSERE)) return false;
+            if (!Talledex.UAU.Helpers.Sistema.UAUInfra.UAUPermissao.ValidarPermissaoSemAlerta("GEARQUIVOS", Talledex.UAU.Helpers.Sistema.PermissaoAcesso.Inserir)) return false;
             using (var unitOfWork = UauUnitOfWorkEx.SqlNewUnitOfWork())
             {
                 var repositorio = unitOfWork.NewService<IGestaoAnexosService>();
@@ -555,7 +555,7 @@ namespace Talledex.UAU.GestaoArmazenamentos.Configuracoes
         /// <returns>Retorna sucesso ou falso na exclusão dos dados.</returns>
         public bool ExcluirConfiguracao()
         {
-            if (!Talledex.UAU.Helpers.Sistema.UAUInfra.UAUPermissao.ValidarPermissaoSemAlerta("GEARQUIVOS", Talledex.UAU.Helpers.Sistema.PermissaoAcesso.EXCLUIR)) return false;
+            if (!Talledex.UAU.Helpers.Sistema.UAUInfra.UAUPermissao.ValidarPermissaoSemAlerta("GEARQUIVOS", Talledex.UAU.Helpers.Sistema.PermissaoAcesso.Excluir)) return false;
             using (var unitOfWork = UauUnitOfWorkEx.SqlNewUnitOfWork())
             {
                 var repositorio = unitOfWork.NewService<IGestaoAnexosService>();

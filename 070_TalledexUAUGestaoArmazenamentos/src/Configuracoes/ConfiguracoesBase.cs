@@ -164,7 +164,7 @@ namespace Talledex.UAU.GestaoArmazenamentos.Configuracoes
                 var gestaoAnexosService = uow.NewService<IGestaoAnexosService>();
                 var integsArmaz = gestaoAnexosService.ConsultarIntegracoes(nomesIntegracoesArmazenamentos);
                 var integrLocal = integsArmaz
-                    .Where(x => x.Nome_int == IntegracaoTipos.GetNome_int().AnexoLocal)
+                    .Where(x => x.Nome_int == Dal.Contracts.Services.IntegracaoTipos.GetNome_int().AnexoLocal)
                     .FirstOrDefault();
 
                 var allConfigs = gestaoAnexosService.ConsultarConfiguracaoConfig(

@@ -305,7 +305,7 @@ namespace Talledex.UAU.GestaoArmazenamentos.Configuracoes
                 {
                     IntegracaoConfig = integracao;
 
-                    IList<IIntegracaoConfig> confis = service.ConsultarConfiguracaoConfig(integracao);
+                    IEnumerable<IIntegracaoConfig> confis = service.ConsultarConfiguracaoConfig(integracao);
 
                     // Rows with keys not listed in the switch are ignored. If a key appears twice,
                     // the last row wins.
@@ -878,7 +878,7 @@ namespace Talledex.UAU.GestaoArmazenamentos.Configuracoes
 
                     // A failed load with no exception records no message and leaves content and
                     // size as they were.
-                    if (ServicoArquivos.LoadFile(arquivo.CaminhoCompleto, ref data, ref e))
+                    if (ServicoArquivos.LoadFile(arquivo.CaminhoCompleto, out data, out e))
                     {
                         arquivo.ConteudoArquivo = data;
 

@@ -2,7 +2,7 @@ using Talledex.UAU.Dal.Contracts;
 using Talledex.UAU.Dal.Contracts.Services;
 using Talledex.UAU.GestaoArmazenamentos.Configuracoes;
 using Talledex.UAU.GestaoArmazenamentos.Interfaces.Configuracoes;
-using Talledex.UAU.Repositorio.Integracao;
+using static Talledex.UAU.Repositorio.Integracao;
 using System;
 using System.Collections.Generic;
 using System.Linq;
@@ -71,7 +71,7 @@ namespace Talledex.UAU.GestaoArmazenamentos.Helpers
             var _LIntegracaoNome = configuracaoBase.IntegracaoNome;
             var _LIntegracaoDescricao = configuracaoBase.IntegracaoDescricao;
 
-            configuracaoBase.ConsultarConfiguracao();
+            configuracaoBase.ConsultarConfiguracao(0);
             // IntegracaoId 0 means no saved configuration exists, so the captured identity values
             // are restored for a new record.
             if (configuracaoBase.IntegracaoId == 0)

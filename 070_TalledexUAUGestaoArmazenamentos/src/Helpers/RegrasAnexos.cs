@@ -99,7 +99,7 @@ namespace Talledex.UAU.GestaoArmazenamentos.Helpers
         /// </summary>
         /// <param name="identificador_arq"></param>
         /// <returns></returns>
-        public static string GetValorConstante(string identificador_arq)
+        public static string GetValorConstante(this string identificador_arq)
         {
             // Takes the token before the first space, in upper case. For the exclusive constants
             // CODGER and CADASTRO the text is cut at the first '-' instead, so the constant may
@@ -168,7 +168,7 @@ namespace Talledex.UAU.GestaoArmazenamentos.Helpers
         /// <param name="identificador_arq"></param>
         /// <param name="removerEmpresa">Se verdadeiro remove o último item a direita do array</param>
         /// <returns></returns>
-        public static string GetValorChave(string identificador_arq, bool removerEmpresa = false)
+        public static string GetValorChave(this string identificador_arq, bool removerEmpresa = false)
         {
             var retorno = GetValorChaveToArray(identificador_arq, removerEmpresa);
             if (retorno.Length == 0)
@@ -234,7 +234,7 @@ namespace Talledex.UAU.GestaoArmazenamentos.Helpers
         /// </summary>
         /// <param name="valor"></param>
         /// <returns></returns>
-        public static string LimparCampo(string valor)
+        public static string LimparCampo(this string valor)
             // remove o separador ' '
             => valor.Replace(TAGSeparador1, StringHelpers.CharEmpty)
                     // remove o separador '-'
@@ -251,7 +251,7 @@ namespace Talledex.UAU.GestaoArmazenamentos.Helpers
         /// Limpa o nome do arquivo e da pasta dos caracteres especiais
         /// </summary>
         /// <param name="value"></param>
-        public static string LimparCaractererEspeciaisArquivoPasta(string value)
+        public static string LimparCaractererEspeciaisArquivoPasta(this string value)
         {
             if (string.IsNullOrEmpty(value) || string.IsNullOrWhiteSpace(value))
                 return string.Empty;
@@ -402,7 +402,7 @@ namespace Talledex.UAU.GestaoArmazenamentos.Helpers
                 DataTable result = null; Exception ocorridoErroEmException = null;
                 // On failure the service reports the error through ocorridoErroEmException instead
                 // of throwing, and the error is attached to the result.
-                if (gestao.ExecutarConsultaPersonalizada(sintaxe, dadosDePara, ref result, ref ocorridoErroEmException))
+                if (gestao.ExecutarConsultaPersonalizada(sintaxe, dadosDePara, out result, out ocorridoErroEmException))
                 {
                     resultado.AddResultValid(result);
                     resultado.Status = StatusReturn.Ok;

@@ -8,7 +8,7 @@ using Talledex.UAU.Dal.Interfaces.Dto;
 using Talledex.UAU.ContratosVendas.AppServices.Ajudantes.Integracao;
 using Talledex.UAU.ContratosVendas.Models.Economizador;
 using Talledex.UAU.ContratosVendas.Ajudantes;
-using Talledex.UAU.Helpers.Sistema.UAUInfra;
+using static Talledex.UAU.Helpers.Sistema.UAUInfra;
 using IResultadoCalcEconomizador = Talledex.UAU.ContratosVendas.Interfaces.Economizador.IResultadoCalcEconomizador;
 
 namespace Talledex.UAU.ContratosVendas.AppServices.Economizador

@@ -1,3 +1,4 @@
+using IMeiosRecebimento = Talledex.UAU.ContratosVendas.AppServices.Interfaces.TiposParcelas.IMeiosRecebimento;
 using Talledex.UAU.AppService.Core.AppInicialize;
 using Talledex.UAU.ContratosVendas.AppServices.Interfaces.TiposParcelas;
 using Talledex.UAU.ContratosVendas.Interfaces.TiposParcelas;
@@ -14,10 +15,10 @@ namespace Talledex.UAU.ContratosVendas.AppServices.TiposParcelas
     /// </summary>
     internal class MeiosRecebimentoService : ServicesBase, IMeiosRecebimentoService
     {
-        private readonly IMeiosRecebimento servico;
+        private readonly Talledex.UAU.ContratosVendas.Interfaces.TiposParcelas.IMeiosRecebimento servico;
         public MeiosRecebimentoService()
         {
-            this.servico = FabricaServicos.CriarInstanciaObjeto<IMeiosRecebimento>();
+            this.servico = FabricaServicos.CriarInstanciaObjeto<Talledex.UAU.ContratosVendas.Interfaces.TiposParcelas.IMeiosRecebimento>();
         }
         /// <summary>
         /// T must have a public parameterless constructor, because

@@ -1,3 +1,4 @@
+using IPadraoCobranca = Talledex.UAU.ContratosVendas.AppServices.Interfaces.TiposParcelas.IPadraoCobranca;
 using Talledex.UAU.AppService.Core.AppInicialize;
 using Talledex.UAU.ContratosVendas.AppServices.Interfaces.TiposParcelas;
 using Talledex.UAU.ContratosVendas.Interfaces.TiposParcelas;
@@ -14,10 +15,10 @@ namespace Talledex.UAU.ContratosVendas.AppServices.TiposParcelas
     /// </summary>
     internal class PadraoCobrancaService : ServicesBase, IPadraoCobrancaService
     {
-        private readonly IPadraoCobranca servico;
+        private readonly Talledex.UAU.ContratosVendas.Interfaces.TiposParcelas.IPadraoCobranca servico;
         public PadraoCobrancaService()
         {
-            this.servico = FabricaServicos.CriarInstanciaObjeto<IPadraoCobranca>();
+            this.servico = FabricaServicos.CriarInstanciaObjeto<Talledex.UAU.ContratosVendas.Interfaces.TiposParcelas.IPadraoCobranca>();
         }
 
         /// <summary>

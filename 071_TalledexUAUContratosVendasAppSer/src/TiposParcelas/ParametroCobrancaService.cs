@@ -1,3 +1,4 @@
+using IParametroCobranca = Talledex.UAU.ContratosVendas.AppServices.Interfaces.TiposParcelas.IParametroCobranca;
 using Talledex.UAU.AppService.Core.AppInicialize;
 using Talledex.UAU.ContratosVendas.AppServices.Interfaces.TiposParcelas;
 using Talledex.UAU.ContratosVendas.Interfaces.TiposParcelas;
@@ -14,10 +15,10 @@ namespace Talledex.UAU.ContratosVendas.AppServices.TiposParcelas
     /// </summary>
     internal class ParametroCobrancaService : ServicesBase, IParametroCobrancaService
     {
-        private readonly IParametroCobranca servico;
+        private readonly Talledex.UAU.ContratosVendas.Interfaces.TiposParcelas.IParametroCobranca servico;
         public ParametroCobrancaService()
         {
-            this.servico = FabricaServicos.CriarInstanciaObjeto<IParametroCobranca>();
+            this.servico = FabricaServicos.CriarInstanciaObjeto<Talledex.UAU.ContratosVendas.Interfaces.TiposParcelas.IParametroCobranca>();
         }
 
         public List<T> ConsultaParametroCobranca<T>(string tipoParcela) where T : class, IParametroCobranca

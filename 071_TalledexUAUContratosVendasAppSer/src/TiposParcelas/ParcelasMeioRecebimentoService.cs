@@ -1,3 +1,4 @@
+using IParcelasMeioRecebimento = Talledex.UAU.ContratosVendas.AppServices.Interfaces.TiposParcelas.IParcelasMeioRecebimento;
 using Talledex.UAU.AppService.Core.AppInicialize;
 using Talledex.UAU.ContratosVendas.AppServices.Interfaces.TiposParcelas;
 using Talledex.UAU.ContratosVendas.Interfaces.TiposParcelas;
@@ -14,10 +15,10 @@ namespace Talledex.UAU.ContratosVendas.AppServices.TiposParcelas
     /// </summary>
     internal class ParcelasMeioRecebimentoService : ServicesBase, IParcelasMeioRecebimentoService
     {
-        private readonly IParcelasMeioRecebimento servico;
+        private readonly Talledex.UAU.ContratosVendas.Interfaces.TiposParcelas.IParcelasMeioRecebimento servico;
         public ParcelasMeioRecebimentoService()
         {
-            this.servico = FabricaServicos.CriarInstanciaObjeto<IParcelasMeioRecebimento>();
+            this.servico = FabricaServicos.CriarInstanciaObjeto<Talledex.UAU.ContratosVendas.Interfaces.TiposParcelas.IParcelasMeioRecebimento>();
         }
 
         public List<T> ConsultaParcelasMeioRecebimento<T>(string tipoParcela) where T : class, IParcelasMeioRecebimento

@@ -1,8 +1,11 @@
+using IParcelas = Talledex.UAU.ContratosVendas.AppServices.Interfaces.TiposParcelas.IParcelas;
+using IPadraoCobranca = Talledex.UAU.ContratosVendas.AppServices.Interfaces.TiposParcelas.IPadraoCobranca;
+using IParcelasMeioRecebimento = Talledex.UAU.ContratosVendas.AppServices.Interfaces.TiposParcelas.IParcelasMeioRecebimento;
 using Talledex.UAU.AppService.Core.AppInicialize;
 using Talledex.UAU.ContratosVendas.AppServices.Interfaces.TiposParcelas;
 using Talledex.UAU.ContratosVendas.Interfaces.TiposParcelas;
 using Talledex.UAU.Helpers.Execucao;
-using Talledex.UAU.Helpers.Sistema.UAUInfra;
+using static Talledex.UAU.Helpers.Sistema.UAUInfra;
 using Talledex.UAU.Injector.Clientes;
 using System;
 using System.Collections.Generic;

@@ -42,7 +42,7 @@ namespace Talledex.UAU.RabbitMQ.RabbitMQ
             {
                 var script = uow.NewService<IRabbitMQUauService>();
 
-                return script.ConsultarLogEntrada();
+                return script.ConsultarLogEntrada(null, null);
             }
         }
 
@@ -52,7 +52,7 @@ namespace Talledex.UAU.RabbitMQ.RabbitMQ
             {
                 var script = uow.NewService<IRabbitMQUauService>();
 
-                return script.ConsultarLogSaida();
+                return script.ConsultarLogSaida(null, null);
             }
         }
 

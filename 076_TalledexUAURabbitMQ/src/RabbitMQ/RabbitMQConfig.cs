@@ -3,7 +3,7 @@ using Talledex.UAU.Dal.Contracts.Services;
 using Talledex.UAU.Dal.Interfaces.Entity;
 using Talledex.UAU.Helpers.Execucao;
 using Talledex.UAU.Helpers.Sistema;
-using Talledex.UAU.Helpers.Sistema.UAUInfra;
+using static Talledex.UAU.Helpers.Sistema.UAUInfra;
 using Talledex.UAU.Injector.Clientes;
 using Talledex.UAU.Interfaces.Infra.Criptografia;
 using Talledex.UAU.RabbitMQ.Interfaces;
@@ -65,7 +65,7 @@ namespace Talledex.UAU.RabbitMQ.RabbitMQ
                 using (UauUnitOfWorkEx.RabbitNewUnitOfWork(value.Host_rmq, value.User_rmq, value.Senha_rmq, value.Porta_rmq))
                 {
                     result.AddResultValid("Conexão realizada com sucesso.");
-                    result.Status = StatusReturn.success;
+                    result.Status = StatusReturn.Sucesso;
                 }
             }
             catch (Exception ex)
@@ -77,7 +77,7 @@ namespace Talledex.UAU.RabbitMQ.RabbitMQ
                 else
                     result.AddError(ex);
 
-                result.Status = StatusReturn.error;
+                result.Status = StatusReturn.Error;
             }
 
             return result;

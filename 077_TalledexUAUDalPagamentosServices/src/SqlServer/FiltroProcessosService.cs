@@ -4,7 +4,7 @@ using Talledex.UAU.Dal.Core.SqlServer.Contracts;
 using Talledex.UAU.Dal.Dapper.Attributes;
 using Talledex.UAU.Dal.Entity.Models;
 using Talledex.UAU.Dal.Interfaces.Entity;
-using Talledex.UAU.Helpers.Sistema.UAUInfra;
+using static Talledex.UAU.Helpers.Sistema.UAUInfra;
 using System.Collections.Generic;
 using System.Data;
 using System.Linq;

@@ -9,7 +9,7 @@ namespace Talledex.UAU.Reports.Folha.Rubricas {
     using System.Collections.Generic;
     using System.Drawing.Printing;
     using System.Linq;
-    using Talledex.UAU.Reports.Folha.Enum.EnumeradoresGerais;
+    using static Talledex.UAU.Reports.Folha.Enum.EnumeradoresGerais;
     #endregion
 
 

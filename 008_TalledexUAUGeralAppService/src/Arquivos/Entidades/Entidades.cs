@@ -284,14 +284,14 @@ namespace Talledex.UAU.Geral.AppService.Arquivos.Entidades
         public IOPastaArquivo() { }
 
         /// <summary>
-        /// Only entries of type ARQUIVO become files; every other TipoArquivoIO value is treated as
+        /// Only entries of type Arquivo become files; every other TipoArquivoIO value is treated as
         /// a folder.
         /// </summary>
         public static Interfaces.IIOPastaArquivo GetNew(IArquivoIO value) =>
             new IOPastaArquivo()
             {
                 CaminhoCompleto = value.CaminhoCompleto,
-                IsArquivo = value.Tipo == TipoArquivoIO.ARQUIVO,
+                IsArquivo = value.Tipo == TipoArquivoIO.Arquivo,
                 Nome = value.Nome,
                 Parente = value.Parente,
                 UsuarioPermissaoAcesso = value.UsuarioPermissaoAcesso,

@@ -1,6 +1,6 @@
 using Talledex.UAU.GestaoArmazenamentos.Interfaces.Configuracoes;
 using Talledex.UAU.Geral.AppService.Integracao.Armazenamento.Interfaces;
-using Talledex.UAU.Repositorio.Integracao;
+using static Talledex.UAU.Repositorio.Integracao;
 using System.Collections.Generic;
 
 namespace Talledex.UAU.Geral.AppService.Integracao.Armazenamento

@@ -3,7 +3,7 @@ using UAU.GestaoArmazenamentos.Interfaces.CategoriasGrupos;
 using Talledex.UAU.Geral.AppService.Integracao.Armazenamento.Interfaces;
 using Talledex.UAU.Helpers.Execucao;
 using Talledex.UAU.Injector.Clientes;
-using Talledex.UAU.Repositorio.Integracao;
+using static Talledex.UAU.Repositorio.Integracao;
 using System;
 using System.Collections.Generic;
 using System.Linq;

@@ -105,5 +105,12 @@ Public Class DTOCancelamento
             _pedidoNumero = value
         End Set
     End Property
+
+    ''' <summary>
+    ''' The request holds no resources; Dispose only suppresses finalization.
+    ''' </summary>
+    Public Sub Dispose() Implements IDisposable.Dispose
+        GC.SuppressFinalize(Me)
+    End Sub
 End Class
 End Namespace

@@ -17,7 +17,7 @@ Namespace DTOs.Cobrancas
         End Sub
 
 
-        Public Sub AdicionarParcelaBoleto(item As IParcelasBoleto) Implements ICobrancaBoleto.AdicionarParcelaBoleto
+        Public Sub AdicionarParcelaBoleto(item As IParcelasBoleto)
             Parcelas.Add(item)
         End Sub
     End Class

@@ -98,5 +98,19 @@ Partial Public Class DTOPedidoParcelaCobrancaPix
 
     Public Property ValorDesconto As Double
 
+    ''' <summary>
+    ''' Orders the installments by company, work, sale, general number, number and type.
+    ''' </summary>
+    Public Function CompareTo(ByVal obj As Object) As Integer Implements IComparable.CompareTo
+        Dim outra As DTOPedidoParcelaCobrancaPix = CType(obj, DTOPedidoParcelaCobrancaPix)
+        Dim resultado As Integer = Me._empresa.CompareTo(outra._empresa)
+        If resultado = 0 Then resultado = String.Compare(Me.Obra, outra.Obra, StringComparison.Ordinal)
+        If resultado = 0 Then resultado = Me.NumeroVenda.CompareTo(outra.NumeroVenda)
+        If resultado = 0 Then resultado = Me.NumeroParcelaGeral.CompareTo(outra.NumeroParcelaGeral)
+        If resultado = 0 Then resultado = Me.NumeroParcela.CompareTo(outra.NumeroParcela)
+        If resultado = 0 Then resultado = String.Compare(Me.TipoParcela, outra.TipoParcela, StringComparison.Ordinal)
+        Return resultado
+    End Function
+
 End Class
 End Namespace

@@ -31,10 +31,10 @@ Public Class RetornoCobPx
     End Property
 
     ''' <summary>
-    ''' TxId is not part of IResultado, so callers that hold only the interface cannot read it.
+    ''' TxId is the Pix code of IResultado.
     ''' </summary>
     Private _txId As String
-    Public Property TxId As String
+    Public Property TxId As String Implements IResultado.TxId
         Get
             Return _txId
         End Get
@@ -147,7 +147,7 @@ Public Class RetornoCobPx
     ''' <summary>
     ''' Only suppresses finalization. Nothing is released.
     ''' </summary>
-    Public Sub Dispose()
+    Public Sub Dispose() Implements IDisposable.Dispose
         GC.SuppressFinalize(Me)
     End Sub
 End Class

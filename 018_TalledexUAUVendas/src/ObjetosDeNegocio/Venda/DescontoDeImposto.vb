@@ -340,7 +340,7 @@ Namespace ObjetosDeNegocio.Venda
 
                 ' tipoDeParcela is upper-cased by CustomToUpper and trimmed, so the domain list
                 ' must hold entries in that form.
-                If (dominioTipoParcelaSemDescontoImposto.Contains(CustomToUpper(tipoDeParcela).Trim())) Then
+                If (dominioTipoParcelaSemDescontoImposto.Contains(tipoDeParcela.CustomToUpper().Trim())) Then
                     estaValido = False
                     _inconsistencias.Add($"         - Não é possível gerar imposto para parcelas do tipo custas, seguro, resíduo ou resíduo agrupado.")
                 End If

@@ -72,8 +72,11 @@ Partial Public Class Parcela
     ' Campos de CAPs
 
     ' Custa
+    ' _padraoCobranca stands with its property PadraoCobranca in Parcela.2.vb.
+#If False Then
     <XmlElement(Form:=XmlSchemaForm.Unqualified)>
     Private _padraoCobranca As Integer
+#End If
 
 
 

@@ -39,7 +39,7 @@ namespace Talledex.UAU.BoletoRegistroOnLine.Bancos.Santander
             // Enum.Parse throws.
             TipoDesconto tipoDesconto = (desconto == null)
                                             ? TipoDesconto.Isento
-                                            : (TipoDesconto)Enum.Parse(typeof(TipoDesconto), desconto.Tipo);
+                                            : (TipoDesconto)System.Enum.Parse(typeof(TipoDesconto), desconto.Tipo);
 
             double valorDesconto = (desconto == null) ? 0.00 : desconto.Valor;
 
@@ -52,7 +52,7 @@ namespace Talledex.UAU.BoletoRegistroOnLine.Bancos.Santander
             
             TipoProtesto tipoProtesto = (instrucaoProtesto == null)
                 ? TipoProtesto.NaoProtestar
-                : (TipoProtesto)Enum.Parse(typeof(TipoProtesto), instrucaoProtesto.TipoInstrucao);
+                : (TipoProtesto)System.Enum.Parse(typeof(TipoProtesto), instrucaoProtesto.TipoInstrucao);
 
 
             IInstrucao instrucaoBaixa = boletoGenerico.InstrucoesCobranca.Where(x => x.InstrucaoCobranca == "BAIXAR").FirstOrDefault();
@@ -91,7 +91,7 @@ namespace Talledex.UAU.BoletoRegistroOnLine.Bancos.Santander
 
             // Especie must name a valid Especie member, or Enum.Parse throws.
             Titulo = new Titulo(boletoGenerico.ValorCobrado,
-                                    (Especie)Enum.Parse(typeof(Especie), boletoGenerico.Especie),
+                                    (Especie)System.Enum.Parse(typeof(Especie), boletoGenerico.Especie),
                                     boletoGenerico.NossoNumero, boletoGenerico.SeuNumero, boletoGenerico.DataVencimento,
                                     boletoGenerico.DataEmissao, InstrucoesDoTitulo, false);
 

@@ -269,25 +269,25 @@ Public Class ListaDescontosMedicao
                                                       x.medicao = medicao And
                                                       x.itemmedicao = itemmedicao).ToList
 
-                Case DAL.WhereParameter.Operand.Maior
+                Case DAL.WhereParameter.Operand.GreaterThan
                     _Lista = _Lista.Where(Function(x) x.empresa = empresa And
                                                       x.contrato = contrato And
                                                       x.medicao > medicao And
                                                       x.itemmedicao = itemmedicao).ToList
 
-                Case DAL.WhereParameter.Operand.MaiorIgual
+                Case DAL.WhereParameter.Operand.GreaterThanOrEqual
                     _Lista = _Lista.Where(Function(x) x.empresa = empresa And
                                                       x.contrato = contrato And
                                                       x.medicao >= medicao And
                                                       x.itemmedicao = itemmedicao).ToList
 
-                Case DAL.WhereParameter.Operand.Menor
+                Case DAL.WhereParameter.Operand.LessThan
                     _Lista = _Lista.Where(Function(x) x.empresa = empresa And
                                                       x.contrato = contrato And
                                                       x.medicao < medicao And
                                                       x.itemmedicao = itemmedicao).ToList
 
-                Case DAL.WhereParameter.Operand.MenorIgual
+                Case DAL.WhereParameter.Operand.LessThanOrEqual
                     _Lista = _Lista.Where(Function(x) x.empresa = empresa And
                                                       x.contrato = contrato And
                                                       x.medicao <= medicao And

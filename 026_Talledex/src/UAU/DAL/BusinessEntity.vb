@@ -10,7 +10,7 @@ Namespace UAU.DAL
     ''' thread's TransactionMgr. Insert, Alter and Delete write one Info object directly.
     ''' </summary>
     Public MustInherit Class BusinessEntity
-        Implements IBusinessEntity
+        Implements IBusinessEntity, IDisposable
 
         ''' <summary>Names of the appSettings keys the connection is read from.</summary>
         Public Const DefaultConnectionStringConfig As String = "UAUConnection"
@@ -723,6 +723,12 @@ Namespace UAU.DAL
         End Sub
 
 #End Region
+
+        ''' <summary>Callers write Using New X: the rows loaded are let go, closing the recordset.</summary>
+        Public Sub Dispose() Implements IDisposable.Dispose
+            If IsOpen Then _view.Close()
+            _view = Nothing
+        End Sub
 
     End Class
 End Namespace

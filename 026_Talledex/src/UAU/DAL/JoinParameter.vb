@@ -27,6 +27,26 @@ Public Class JoinParameter
         '' V.0.3 [05/11/2008] - Declarando os tipos de junção de subqueries
         CrossApply = 5
         OuterApply = 6
+        ' Other names of these joins that callers use.
+        Inner = 1
+        JoinInner = 1
+        INNER_JOIN = 1
+        [Join] = 1
+        _INNER = 1
+        jtINNER = 1
+        Left = 2
+        LeftOuterJoin = 2
+        LeftOuter = 2
+        LEFT_JOIN = 2
+        JoinLeft = 2
+        _LEFT = 2
+        LEFT_OUTER = 2
+        enumLeftJoin = 2
+        LEFT_OUTER_JOIN = 2
+        jtLeft = 2
+        Right = 3
+        RightOuter = 3
+        FullOuter = 4
 
     End Enum
 #End Region

@@ -13,6 +13,9 @@ Namespace UAU.DAL
         Public Enum Operand
             Equal = 1
             Igual = 1
+            ' Other names of Equal that table classes of other versions give as the default operand.
+            EQ = 1
+            IgualA = 1
             NotEqual = 2
             GreaterThan = 3
             GreaterThanOrEqual = 4
@@ -25,12 +28,107 @@ Namespace UAU.DAL
             Between = 11
             In_ = 12
             NotIn = 13
+            ' Other names of these operators that callers in the table classes and components use.
+            Equals = 1
+            Equal_ = 1
+            Igual_ = 1
+            IsEqual = 1
+            ExactlyEqual = 1
+            Different = 2
+            Diferente = 2
+            Diferent = 2
+            Not_Equal = 2
+            NOT_EqualS_TO = 2
+            NotEqual_ = 2
+            DoesNotEqual = 2
+            DifferentThan = 2
+            Different_ = 2
+            Diferente_ = 2
+            Diferent_From = 2
+            DifDe = 2
+            Not_Eq = 2
+            Greater = 3
+            Maior = 3
+            Opr_Maior = 3
+            GreatThan = 3
+            Greater_Than = 3
+            Major = 3
+            GreaterOrEqual = 4
+            MaiorOuIgual = 4
+            Greater_Equal = 4
+            Maior_Igual = 4
+            MoreOrEqual = 4
+            MaiorIgual = 4
+            Greater_Than_Or_Equal = 4
+            GreaterThanEqual = 4
+            GREATER_OR_EQUAL = 4
+            MoreEqual = 4
+            Maior_Ou_Igual_A = 4
+            Greater_Than_Equal = 4
+            GreaterThan_EqualsTo = 4
+            Ge = 4
+            GT_OR_EQUAL = 4
+            Bigger_Equal = 4
+            Greater_Than_or_Equal_To = 4
+            GreaterThen = 4
+            Menor = 5
+            Lower = 5
+            Less = 5
+            LowerThan = 5
+            LessThen = 5
+            MinorThan = 5
+            Less_Than = 5
+            LessOrEqual = 6
+            Less_Than_Or_Equal = 6
+            Menor_Igual = 6
+            Less_Equal = 6
+            MenorIgual = 6
+            Smaller_Equal = 6
+            Menor_ou_Igual_que = 6
+            Menor_Ou_Igual_A = 6
+            MenorOuIgual = 6
+            MINOR_EQUAL_THAN = 6
+            LessThan_EqualThan = 6
+            LessThanEqual = 6
+            LessEqual = 6
+            Le = 6
+            Less_Than_or_Equal_To = 6
+            [Like] = 7
+            IS_NULL = 9
+            IsNull_ = 9
+            Nulo = 9
+            Null = 9
+            IS_NOT_NULL = 10
+            IsNot_NULL = 10
+            NotNull = 10
+            NotNullable = 10
+            _Between = 11
+            BetweenAnd = 11
+            Entre = 11
+            [In] = 12
+            __IN = 12
+            _In = 12
+            IsIn = 12
+            InList = 12
+            IN_LIST = 12
+            Em = 12
+            UsarIN_ = 12
+            Inside = 12
+            NOT_IN_ = 13
         End Enum
 
         Public Enum Conj
             AND_ = 1
             OR_ = 2
             UseDefault = 3
+            ' Other names of AND and OR that callers use.
+            [And] = 1
+            AndSql = 1
+            AndC = 1
+            _And = 1
+            AndX = 1
+            [Or] = 2
+            _Or = 2
         End Enum
 
         '' A tabela/alias que foi atrelada ao parêmtro que está sendo setado...

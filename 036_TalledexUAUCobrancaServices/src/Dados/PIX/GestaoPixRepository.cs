@@ -1,6 +1,6 @@
 using Talledex.UAU.Cobranca.Services.Modelos;
 using Talledex.UAU.DAL;
-using Talledex.UAU.Helpers.Sistema.UAUInfra;
+using static Talledex.UAU.Helpers.Sistema.UAUInfra;
 using Talledex.UAU.Repositorio;
 using System;
 using System.Linq;

@@ -421,7 +421,7 @@ namespace Talledex.UAU.Cobranca.Services.Dominios.Bancario
     {
       // Keys are 2048-bit RSA; both halves are stored together so a public key is never saved
       // without its private key.
-      var retorno = new CSRCobrancaPix().GerarParChavesPrivadaEPublica(CSRCobrancaPix.RsaKeyLength.KeyLength2048);
+      var retorno = new CSRCobrancaPix().GerarParChavesPrivadaEPublica(CSRCobrancaPix.RsaKeyLength.Length2048Bits);
       this.SalvarChaves(retorno.PublicKey, retorno.PrivateKey);
     }
 
@@ -544,7 +544,7 @@ namespace Talledex.UAU.Cobranca.Services.Dominios.Bancario
       var csrInfoUtil = new CSRCobrancaPix();
       // The certificate request is always for country BR, signed with SHA-256 with RSA and
       // 2048-bit keys; the returned value is the request text.
-      var retorno = csrInfoUtil.GerarInfoCertificadoBoletoOnline(CN, OU, L, ST, chavePrivada, "BR", CSRCobrancaPix.SignatureAlgorithm.SHA256WithRSAEncryption, CSRCobrancaPix.RsaKeyLength.KeyLength2048);
+      var retorno = csrInfoUtil.GerarInfoCertificadoBoletoOnline(CN, OU, L, ST, chavePrivada, "BR", CSRCobrancaPix.SignatureAlgorithm.SHA256, CSRCobrancaPix.RsaKeyLength.Length2048Bits);
       return retorno.Csr;
     }
 
@@ -746,7 +746,7 @@ namespace Talledex.UAU.Cobranca.Services.Dominios.Bancario
       var msgRetorno = string.Empty;
       // The permission check uses the fixed program code for certificate removal; the message from
       // the check is returned whether or not it passes.
-      if (!Talledex.UAU.Helpers.Sistema.UAUInfra.UAUPermissao.ValidarPermissaoSemAlerta(PROGRAMA_PERMISSAO, permissao, ref msgRetorno))
+      if (!Talledex.UAU.Helpers.Sistema.UAUInfra.UAUPermissao.ValidarPermissaoSemAlerta(PROGRAMA_PERMISSAO, permissao, out msgRetorno))
       {
         mensagemRetorno = msgRetorno;
         return false;

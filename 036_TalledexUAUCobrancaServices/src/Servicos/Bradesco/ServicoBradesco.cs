@@ -32,7 +32,7 @@ namespace Talledex.UAU.Cobranca.Services.Servicos.Bradesco
     /// live in the shared InfoAutenticacao, so every call first has to run ConfigurarDadosEnvio or
     /// ConfigurarDadosConsulta for the right company and billing pattern.
     /// </summary>
-    public class ServicoBradesco : IServiceFactory
+    public partial class ServicoBradesco : IServiceFactory
     {
         private BradescoPix _pixBradesco;
         private IDTOPixGenerico _dtoPix;
@@ -619,7 +619,7 @@ namespace Talledex.UAU.Cobranca.Services.Servicos.Bradesco
                 var acs = new CertificadoCSR();
                 // Subject fields are made upper case and stripped of accents. The country is fixed
                 // to BR, with an RSA 2048 key and SHA-256.
-                CSRCobrancaPix.InfoCertificado info = cp.GerarInfoCertificado(CN, OU.RemoverAcentuacao().ToUpper(), L.RemoverAcentuacao().ToUpper(), ST.RemoverAcentuacao().ToUpper(), "BR",CSRCobrancaPix.SignatureAlgorithm.SHA256,CSRCobrancaPix.RsaKeyLength.Rsa2048);
+                CSRCobrancaPix.InfoCertificado info = cp.GerarInfoCertificado(CN, OU.RemoverAcentuacao().ToUpper(), L.RemoverAcentuacao().ToUpper(), ST.RemoverAcentuacao().ToUpper(), "BR",CSRCobrancaPix.SignatureAlgorithm.SHA256,CSRCobrancaPix.RsaKeyLength.Length2048Bits);
 
                //c - enviar o csr
                 IResultado resEnvio = EnvioArquivoCSR(info.Csr, Token);

@@ -518,7 +518,7 @@ namespace Talledex.UAU.Cobranca.Services.Servicos.Sicoob
                         _repository.GravarLogErros(ResultadoPixServicoWeb.MapRespostaParaObjetoLogErros(logEvento, _resultadoWeb.Texto, "PIX Sicoob por TxId", "Registro PIX", _padraoCobranca, "Sicoob"));
 
                         retorno.Sucesso = false;
-                        retorno.Mensagens.AppendLine($"Erro ao consultar o registro por TxId: { _resultadoWeb.StatusCode} - { _resultadoWeb.StatusCode.GetStatusCode().Descricao}. Banco Sicoob.");
+                        retorno.Mensagens.AppendLine($"Erro ao consultar o registro por TxId: { _resultadoWeb.StatusCode} - { EnHttpCode.GetStatusCode(_resultadoWeb.StatusCode).Descricao}. Banco Sicoob.");
 
                         return retorno;
                     }

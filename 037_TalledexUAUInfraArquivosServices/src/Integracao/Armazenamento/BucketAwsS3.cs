@@ -73,23 +73,23 @@ namespace Talledex.UAU.Infra.Arquivos.Services.Integracao.Armazenamento
             try
             {
                 this.s3Client = this.CriarInstanciaS3Client(awsKey, awsSecret);
-                bool existe = AmazonS3Util.DoesS3BucketExist(nome, s3Client);
+                bool existe = AmazonS3Util.DoesS3BucketExist(s3Client, nome);
 
                 if (existe)
                 {
                     // A bucket must be empty before it can be deleted. Only the first listing page
                     // is removed here, so a bucket with more objects fails to delete, and the
                     // method returns false.
-                    using (ListObjectsResponse response = s3Client.ListObjects(new ListObjectsRequest().WithBucketName(nome)))
+                    ListObjectsResponse response = s3Client.ListObjects(new ListObjectsRequest().WithBucketName(nome));
                     {
                         if (response.S3Objects.Count > 0)
                         {
-                            var keys = response.S3Objects.Select(obj => new KeyVersion(obj.Key)).ToList();
+                            var keys = response.S3Objects.Select(obj => new KeyVersion { Key = obj.Key }).ToList();
 
                             var multiObjectDeleteRequest = new DeleteObjectsRequest()
                             {
                                 BucketName = nome,
-                                Keys = keys
+                                Objects = keys
                             };
                             s3Client.DeleteObjects(multiObjectDeleteRequest);
                         }

@@ -19,7 +19,7 @@ Namespace APIs.Obras
             Try
                 Dim _businessGerObras As New Talledex.UAU.Comp.GerObras
                 Dim dt As New DataTable
-                Dim _resultadoExecusao As New ResultadoExecucao
+                Dim _resultadoExecusao As New Talledex.UAU.Comp.ResultadoExecucao
 
                 If request.obra.Length > 5 Then
                     _resultadoExecusao.Mensagem = "Código da obra deve ter no máximo 5 caracteres."

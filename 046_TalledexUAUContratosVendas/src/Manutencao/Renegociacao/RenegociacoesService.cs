@@ -68,7 +68,7 @@ namespace Talledex.UAU.ContratosVendas.Manutencao.Renegociacao
         public bool ValidarPermissoes(short empresa, string obra, PermissaoAcesso permissao, out string mensagemRetorno)
         {
             var mensagem = string.Empty;
-            if (!UAUInfra.UAUPermissao.ValidarPermissaoSemAlerta(empresa, obra, PROGRAMA_PERMISSAO, permissao, ref mensagem))
+            if (!UAUInfra.UAUPermissao.ValidarPermissaoSemAlerta(empresa, obra, PROGRAMA_PERMISSAO, permissao, out mensagem))
             {
                 mensagemRetorno = mensagem;
                 return false;
@@ -147,7 +147,7 @@ namespace Talledex.UAU.ContratosVendas.Manutencao.Renegociacao
                         // text.
                         mensagemRetorno = "Renegociação aprovada.\n" + erro;
 
-                        if (_inadimplenciaProxy.ExisteParcelaEnviadaSPC(dadosRenegociacaoHist.Empresa_vhist, dadosRenegociacaoHist.Obra_vhist, dadosRenegociacaoHist.NumVend_vhist))
+                        if (_inadimplenciaProxy.ExisteParcelaEnviadaSPC(dadosRenegociacaoHist.Empresa_vhist, dadosRenegociacaoHist.Obra_vhist, dadosRenegociacaoHist.NumVend_vhist, 0, 0, "", 0))
                         {
                             mensagemRetorno += string.Format("\nAs parcelas negativadas no SPC da empresa: {0}, obra: {1}, venda: {2}, foram enviadas para baixa:\n {3}",
                                 dadosRenegociacaoHist.Empresa_vhist, dadosRenegociacaoHist.Obra_vhist, dadosRenegociacaoHist.NumVend_vhist,
@@ -159,7 +159,7 @@ namespace Talledex.UAU.ContratosVendas.Manutencao.Renegociacao
                         // The webhook and the unmarking of credit-bureau write-offs run after
                         // commit, so they see the restored sale.
                         _renegociacaoProxy.DispararWebhookStatusVenda(dadosRenegociacaoHist.Empresa_vhist, dadosRenegociacaoHist.Obra_vhist, dadosRenegociacaoHist.NumVend_vhist);
-                        if (_inadimplenciaProxy.ExisteParcelaEnviadaSPC(dadosRenegociacaoHist.Empresa_vhist, dadosRenegociacaoHist.Obra_vhist, dadosRenegociacaoHist.NumVend_vhist))
+                        if (_inadimplenciaProxy.ExisteParcelaEnviadaSPC(dadosRenegociacaoHist.Empresa_vhist, dadosRenegociacaoHist.Obra_vhist, dadosRenegociacaoHist.NumVend_vhist, 0, 0, "", 0))
                         {
                             _inadimplenciaProxy.ExecutarDesmarcarBaixaAutomaticaParcelas(dadosRenegociacaoHist.Empresa_vhist, dadosRenegociacaoHist.Obra_vhist, dadosRenegociacaoHist.NumVend_vhist);
                         }

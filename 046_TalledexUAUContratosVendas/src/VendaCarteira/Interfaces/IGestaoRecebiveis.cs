@@ -1,4 +1,4 @@
-using Talledex.UAU.ContratosVendas.VendaCarteira.Recebiveis.GestaoRecebiveis;
+using static Talledex.UAU.ContratosVendas.VendaCarteira.Recebiveis.GestaoRecebiveis;
 using Talledex.UAU.Dal.Interfaces.Dto;
 using System.Collections.Generic;
 

@@ -223,7 +223,7 @@ Namespace NFSe.Estrutura
         ''' and a single-item ListaRps. RPS that already carry an NFSe number are skipped, and an
         ''' empty list comes back when all of them do.
         ''' </summary>
-        Public Function MontaLoteArquivosIndividuais(ByVal serializador As XMLSerializador, ByVal servico As Fiscal.NFSe.Talledex.ServicosNFSeTalledex) As List(Of String)
+        Public Function MontaLoteArquivosIndividuais(ByVal serializador As XMLSerializador, ByVal servico As Talledex.ServicosNFSeTalledex) As List(Of String)
             Dim ArquivoXMLTalledexLote = New List(Of String)
             Try
                 For Each notafiscal In servico.EnviarLoteRPS.ListaRps

@@ -83,7 +83,7 @@ Namespace NFSe.Modelos
             End Get
         End Property
 
-        Public Overrides Function CertificadoObrigatorio(ByVal QualServico As ServicosNFSe) As Boolean
+        Public Overrides Function CertificadoObrigatorio(ByVal QualServico As Fiscal.NFSe.ServicosNFSe) As Boolean
             Return True
         End Function
         Public Overrides Function MunicipioPossuiServicoEmail() As Boolean
@@ -118,7 +118,7 @@ Namespace NFSe.Modelos
                  }
         End Function
 
-        Protected Overrides Function ArquivoSchemaMunicipio(ByVal QualServico As ServicosNFSe) As String()
+        Protected Overrides Function ArquivoSchemaMunicipio(ByVal QualServico As Fiscal.NFSe.ServicosNFSe) As String()
             Return New String() {
                 NFSeArquivos.Nacional_DPS_v1_01,
                 NFSeArquivos.Nacional_evento_v1_01,
@@ -130,7 +130,7 @@ Namespace NFSe.Modelos
                 NFSeArquivos.Nacional_xmldsig_core_schema_v1_01
                 }
         End Function
-        Protected Overrides Function NameSpaceMunicipio(ByVal QualServico As ServicosNFSe) As String()
+        Protected Overrides Function NameSpaceMunicipio(ByVal QualServico As Fiscal.NFSe.ServicosNFSe) As String()
             ' The namespaces pair up by position with ArquivoSchemaMunicipio. The first seven
             ' schemas use the national namespace and the last one uses xmldsig, so both arrays
             ' must keep the same order.
@@ -145,7 +145,7 @@ Namespace NFSe.Modelos
                 "http://www.w3.org/2000/09/xmldsig#"
                 }
         End Function
-        Protected Overrides Function AssinarArquivoEnvio(ByVal QualServico As ServicosNFSe) As Boolean
+        Protected Overrides Function AssinarArquivoEnvio(ByVal QualServico As Fiscal.NFSe.ServicosNFSe) As Boolean
             Dim Assinar As New XMLAssinador()
             Dim Ok As Boolean = True
             If PreparaCertificadoDigital() Then

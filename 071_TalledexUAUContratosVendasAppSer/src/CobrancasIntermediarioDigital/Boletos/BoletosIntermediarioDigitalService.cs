@@ -1,6 +1,6 @@
 using Talledex.UAU.ContratosVendas.AppServices.Interfaces.CobrancasIntermediarioDigital;
 using Talledex.UAU.ContratosVendas.Interfaces.CobrancasIntermediarioDigital.Boletos;
-using Talledex.UAU.Helpers.Sistema.UAUInfra;
+using static Talledex.UAU.Helpers.Sistema.UAUInfra;
 using Talledex.UAU.Injector.Clientes;
 using System;
 using System.Collections.Generic;

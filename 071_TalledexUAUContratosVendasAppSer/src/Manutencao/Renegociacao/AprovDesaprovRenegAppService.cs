@@ -31,7 +31,7 @@ namespace Talledex.UAU.ContratosVendas.AppServices.Manutencao.Renegociacao
 
             // The permission checked is always AcessarMenuAprovarManutencaoContrato, scoped to the
             // company and work given. The message is returned in both outcomes.
-            if (!_renegociacoes.ValidarPermissoes(empresa, obra, PermissaoAcesso.AcessarMenuAprovarManutencaoContrato, ref mensagem))
+            if (!_renegociacoes.ValidarPermissoes(empresa, obra, PermissaoAcesso.AcessarMenuAprovarManutencaoContrato, out mensagem))
             {
                 mensagemRetorno = mensagem;
                 return false;
@@ -68,7 +68,7 @@ namespace Talledex.UAU.ContratosVendas.AppServices.Manutencao.Renegociacao
             // The request is copied into a DTO created by the service, so the model type T never
             // reaches the service layer.
             IDadosRenegociacaoDTO dadosRenegociacao = _renegociacoes.CreateNewDadosRenegociacao(dadosRequest.AprovaManutencao, dadosRequest.Empresa, dadosRequest.Obra, dadosRequest.Venda);
-            if (!_renegociacoes.AprovarManutencaoVenda(dadosRenegociacao, ref mensagem))
+            if (!_renegociacoes.AprovarManutencaoVenda(dadosRenegociacao, out mensagem))
             {
                 mensagemRetorno = mensagem;
                 return false;

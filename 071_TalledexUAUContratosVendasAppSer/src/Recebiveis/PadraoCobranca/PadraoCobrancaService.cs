@@ -27,7 +27,7 @@ namespace Talledex.UAU.ContratosVendas.AppServices.Recebiveis.PadraoCobranca
         {
             var mensagem = string.Empty;
 
-            if (!padraoCobranca.ValidarPermissoes(tipoPermissao, ref mensagem))
+            if (!padraoCobranca.ValidarPermissoes(tipoPermissao, out mensagem))
             {
                 mensagemRetorno = mensagem;
                 return false;

@@ -101,7 +101,7 @@ namespace Talledex.UAU.Api.Client.Core.Servicos.RestSharp
                 // sent as it is, and form fields take the form's own type.
                 if (string.Equals(header.Key, HeaderContentType, StringComparison.OrdinalIgnoreCase) && temCorpo)
                     continue;
-                restRequest.AddHeader(header.Key, header.Value ?? string.Empty);
+                restRequest.AddHeader(header.Key, TextoHeader(header.Value));
             }
 
             if (rota.BodyParameter.Count > 0)
@@ -204,6 +204,8 @@ namespace Talledex.UAU.Api.Client.Core.Servicos.RestSharp
         private string MontarUrl(ApiMethodRoute rota)
         {
             string url = rota.Rota ?? string.Empty;
+            foreach (var segmento in rota.PathSegParameter)
+                url = url.Replace("{" + segmento.Key + "}", Uri.EscapeDataString(segmento.Value ?? string.Empty));
             if (!EhEnderecoCompleto(url) && !string.IsNullOrEmpty(EnderecoBase))
             {
                 url = url.Length == 0 ? EnderecoBase : EnderecoBase.TrimEnd('/') + "/" + url.TrimStart('/');
@@ -256,9 +258,26 @@ namespace Talledex.UAU.Api.Client.Core.Servicos.RestSharp
         // The Content-Type header of the route when it has one.
         private static string ContentTypeDe(ApiMethodRoute rota, string padrao)
         {
-            return rota.HeaderParameter.TryGetValue(HeaderContentType, out var contentType) && !string.IsNullOrEmpty(contentType)
-                ? contentType
-                : padrao;
+            string contentType = rota.HeaderParameter.TryGetValue(HeaderContentType, out var valor) ? TextoHeader(valor) : null;
+            return !string.IsNullOrEmpty(contentType) ? contentType : padrao;
+        }
+
+        // The text of a header value; a SecureString gives the text it holds.
+        private static string TextoHeader(object valor)
+        {
+            if (valor is System.Security.SecureString seguro)
+            {
+                IntPtr ponteiro = System.Runtime.InteropServices.Marshal.SecureStringToGlobalAllocUnicode(seguro);
+                try
+                {
+                    return System.Runtime.InteropServices.Marshal.PtrToStringUni(ponteiro) ?? string.Empty;
+                }
+                finally
+                {
+                    System.Runtime.InteropServices.Marshal.ZeroFreeGlobalAllocUnicode(ponteiro);
+                }
+            }
+            return Texto(valor, false) ?? string.Empty;
         }
 
         // A value as text: a string as it is, anything else as JSON, or, for a form or query

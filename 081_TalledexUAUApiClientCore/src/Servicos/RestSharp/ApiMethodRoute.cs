@@ -24,11 +24,16 @@ namespace Talledex.UAU.Api.Client.Core.Servicos.RestSharp
 
         public string Rota { get; set; }
 
-        /// <summary>Headers of the call. A Content-Type given here is the type of the body.</summary>
-        public Dictionary<string, string> HeaderParameter { get; } = new Dictionary<string, string>(StringComparer.OrdinalIgnoreCase);
+        /// <summary>Headers of the call. A Content-Type given here is the type of the body. A value
+        /// goes as its text; a SecureString as the text it holds.</summary>
+        public Dictionary<string, object> HeaderParameter { get; } = new Dictionary<string, object>(StringComparer.OrdinalIgnoreCase);
 
         /// <summary>Body fields: form fields, or the members of one JSON object when the format is JSON.</summary>
         public Dictionary<string, object> BodyParameter { get; } = new Dictionary<string, object>();
+
+        /// <summary>Values of the {name} segments of the route: each replaces its segment, escaped;
+        /// a name the route has no segment for is left unused.</summary>
+        public Dictionary<string, string> PathSegParameter { get; } = new Dictionary<string, string>();
 
         /// <summary>Fields appended to the query string of the route.</summary>
         public Dictionary<string, object> QueryParameter { get; } = new Dictionary<string, object>();

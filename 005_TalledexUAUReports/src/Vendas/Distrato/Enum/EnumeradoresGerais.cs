@@ -31,7 +31,8 @@ namespace Talledex.UAU.Reports.Vendas.Distrato.Enum
         {
             DadosCorrecao,
             DadosCabecalho,
-            StatusParcelas
+            StatusParcelas,
+            DataCalcDistrato
         }
     }
 }

@@ -1,7 +1,7 @@
 using System.Collections.Generic;
 using System.Text;
 using Talledex.UAU.Reports.Core.Contracts;
-using Talledex.UAU.Reports.Vendas.Distrato.Enum.EnumeradoresGerais;
+using static Talledex.UAU.Reports.Vendas.Distrato.Enum.EnumeradoresGerais;
 
 namespace Talledex.UAU.Reports.Vendas.Distrato.Query
 {

@@ -30,7 +30,7 @@ namespace Talledex.UAU.Geral.AppService.Integracao.Armazenamento.Entidade
         {
             Num_int = value.Codigo;
             Nome_int = value.Nome;
-            // The interface has no description or origin, so the description is empty and the
+            // The description and origin given are not copied: the description is empty and the
             // origin is set to the fixed value 99.
             Descr_int = string.Empty;
             IsPadrao = value.Padrao;

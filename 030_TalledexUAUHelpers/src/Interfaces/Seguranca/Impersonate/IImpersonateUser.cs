@@ -4,7 +4,7 @@ namespace Talledex.UAU.Seguranca.Impersonate
     /// The network account registered for work on shared folders; AmbienteUsuarioExterno starts
     /// impersonating it until the returned container is disposed.
     /// </summary>
-    public interface IImpersonateUser
+    public interface IImpersonateUser : System.IDisposable
     {
         bool ExisteUsuarioCadastrado();
 

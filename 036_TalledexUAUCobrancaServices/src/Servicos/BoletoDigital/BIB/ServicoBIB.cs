@@ -13,7 +13,7 @@ using Talledex.UAU.Cobrancas.Services.Modelos;
 using Newtonsoft.Json;
 using RestSharp;
 using Talledex.UAU.Dal.Interfaces.Dto;
-using Talledex.UAU.Helpers.Sistema.UAUInfra;
+using static Talledex.UAU.Helpers.Sistema.UAUInfra;
 using Talledex.UAU.Cobranca.Services.Fabricas;
 using Talledex.UAU.Cobranca.Services.Interfaces;
 using Talledex.UAU.Cobranca.Services.Bibliotecas;

@@ -9,7 +9,7 @@ using Talledex.UAU.Cobranca.Services.Modelos.BoletoDigital.Santander.ObjetoDeVal
 using Talledex.UAU.Cobranca.Services.Tools;
 using Talledex.UAU.Dal.Interfaces.Dto;
 using System;
-using UAUInfraLogger = Talledex.UAU.Helpers.Sistema.UAUInfra.UAULogger;
+using static Talledex.UAU.Helpers.Sistema.UAUInfra;
 using Talledex.UAU.Cobrancas.Services.Modelos;
 using Newtonsoft.Json;
 using Newtonsoft.Json.Linq;
@@ -31,7 +31,7 @@ namespace Talledex.UAU.Cobranca.Services.Servicos.BoletoDigital.Santander
     /// (Config01_pcb). Instance state from ConfigurarDadosAutenticacao and
     /// ConfigurarDadosEnvioBoleto must be set before any other call.
     /// </summary>
-    public class ServicoSantanderDigital : IServiceFactoryBoletoDigital
+    public partial class ServicoSantanderDigital : IServiceFactoryBoletoDigital
     {
         private PadraoCobranca _padraoCobranca;
         private ResultadoServicosWeb _resultadoWeb;
@@ -191,7 +191,7 @@ namespace Talledex.UAU.Cobranca.Services.Servicos.BoletoDigital.Santander
             }
             catch (Exception)
             {
-                UAUInfraLogger.LogError("Erro no preenchimento do objeto do DTO de boleto.");
+                UAULogger.LogError("Erro no preenchimento do objeto do DTO de boleto.");
                 throw;
             }
         }
@@ -675,7 +675,7 @@ namespace Talledex.UAU.Cobranca.Services.Servicos.BoletoDigital.Santander
             }
             catch (Exception ex)
             {
-                UAUInfraLogger.LogError("Erro na autenticação." + ex.Message);
+                UAULogger.LogError("Erro na autenticação." + ex.Message);
                 throw;
             }
 

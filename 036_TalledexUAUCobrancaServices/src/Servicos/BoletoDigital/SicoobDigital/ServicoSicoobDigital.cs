@@ -21,7 +21,7 @@ using System.IO;
 using System.Text.RegularExpressions;
 using Talledex.UAU.Cobranca.Services.Modelos.BoletoDigital.Trinus;
 using Talledex.UAU.Cobranca.Services.Interfaces;
-using Talledex.UAU.Helpers.Sistema.UAUInfra;
+using static Talledex.UAU.Helpers.Sistema.UAUInfra;
 
 namespace Talledex.UAU.Cobranca.Services.Servicos.BoletoDigital.SicoobDigital
 {

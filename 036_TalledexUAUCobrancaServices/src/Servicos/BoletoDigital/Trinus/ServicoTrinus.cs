@@ -9,7 +9,7 @@ using Talledex.UAU.Cobranca.Services.Modelos.BoletoDigital.Trinus.ObjetoDeValor;
 using Talledex.UAU.Cobranca.Services.Tools;
 using Talledex.UAU.Cobrancas.Services.Modelos;
 using Talledex.UAU.Dal.Interfaces.Dto;
-using Talledex.UAU.Helpers.Sistema.UAUInfra;
+using static Talledex.UAU.Helpers.Sistema.UAUInfra;
 using Newtonsoft.Json;
 using RestSharp;
 using System;
@@ -21,7 +21,7 @@ using Dradevio.Utils;
 
 namespace Talledex.UAU.Cobranca.Services.Servicos.BoletoDigital.Trinus
 {
-    public class ServicoTrinus : IServiceFactoryBoletoDigital
+    public partial class ServicoTrinus : IServiceFactoryBoletoDigital
     {
         /// <summary>
         /// This is a process-wide token cache shared by every instance and every client id. Add and
@@ -1032,7 +1032,7 @@ namespace Talledex.UAU.Cobranca.Services.Servicos.BoletoDigital.Trinus
                         IList<RespostaCobrancaBoletoDigitalTrinus> retornoTrinus = JsonConvert.DeserializeObject<IList<RespostaCobrancaBoletoDigitalTrinus>>(_resultadoWeb.Texto).Where(r => r.paid == true).ToList();
                         foreach (var cobrancaPaga in retornoTrinus)
                         {
-                            RespostaCobrancaBoletoDigital cobrancaEncontrada = cobrancaPaga.ConverterParaRespostaCobrancaBoletoDigital();
+                            RespostaCobrancaBoletoDigital cobrancaEncontrada = ConverterDTO.ConverterParaRespostaCobrancaBoletoDigital(cobrancaPaga);
                             resultadoCobranca.Add(cobrancaEncontrada);
                         }
                     }

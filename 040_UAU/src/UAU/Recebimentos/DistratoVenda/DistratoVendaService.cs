@@ -43,7 +43,7 @@ namespace UAU.Recebimentos.DistratoVenda
                 return string.Empty;
             }
 
-            return serviceReports.ExportarBase64("DistratoVendaReport", ReportExportsTypes.PDF, parameter);
+            return serviceReports.ExportarBase64("DistratoVendaReport", ReportExportsTypes.Pdf, parameter);
         }
 
         public void GerarRelDistratoSint(byte tipoConsulta, short empresa, string obra, int numVenda, int numVdd, int numVhist)
@@ -65,7 +65,7 @@ namespace UAU.Recebimentos.DistratoVenda
                 return string.Empty;
             }
 
-            return serviceReports.ExportarBase64("DistratoVendaSinteticoReport", ReportExportsTypes.PDF, parameter);
+            return serviceReports.ExportarBase64("DistratoVendaSinteticoReport", ReportExportsTypes.Pdf, parameter);
         }
 
         public void GerarRelDistratoAnali(byte tipoConsulta, short empresa, string obra, int numVenda, int numVdd, int numVhist)
@@ -87,7 +87,7 @@ namespace UAU.Recebimentos.DistratoVenda
                 return string.Empty;
             }
 
-            return serviceReports.ExportarBase64("DistratoVendaAnaliticoReport", ReportExportsTypes.PDF, parameter);
+            return serviceReports.ExportarBase64("DistratoVendaAnaliticoReport", ReportExportsTypes.Pdf, parameter);
         }
 
         /// <summary>

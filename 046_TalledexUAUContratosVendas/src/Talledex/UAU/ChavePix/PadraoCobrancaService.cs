@@ -7,7 +7,7 @@ using Talledex.UAU.Helpers.UtilException;
 using System.Collections.Generic;
 using Talledex.UAU.Helpers.UtilUau;
 using Talledex.UAU.Helpers.Sistema;
-using Talledex.UAU.Helpers.Sistema.UAUInfra;
+using static Talledex.UAU.Helpers.Sistema.UAUInfra;
 using Talledex.UAU.Dal.Interfaces.Dto;
 using Talledex.UAU.Dal.Contracts.Services;
 
@@ -31,7 +31,7 @@ namespace Talledex.UAU.ChavePix
         public bool ValidarPermissoes(PermissaoAcesso permissao, out string mensagemRetorno)
         {
             string msgRetornoValidacaoPermissao = string.Empty;
-            if (!UAUPermissao.ValidarPermissaoSemAlerta(PROGRAMA_PERMISSAO, permissao, ref msgRetornoValidacaoPermissao))
+            if (!UAUPermissao.ValidarPermissaoSemAlerta(PROGRAMA_PERMISSAO, permissao, out msgRetornoValidacaoPermissao))
             {
                 mensagemRetorno = msgRetornoValidacaoPermissao;
                 return false;

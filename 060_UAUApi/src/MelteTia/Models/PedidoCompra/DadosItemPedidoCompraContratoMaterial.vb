@@ -6,7 +6,7 @@ Namespace UAUApi.Models.PedidoCompra
     ''' Message texts for the validator below. WithMessage copies the string when a validator is
     ''' constructed, so changing a field later affects only validators created afterwards.
     ''' </summary>
-    Public Class DadosItemPedidoCompraContratoMaterial
+    Partial Public Class DadosItemPedidoCompraContratoMaterial
         Public Shared edMSG_CODIGO_INSUMO_OBRIGATORIO As String = "O código do insumo deve ser informado."
         Public Shared edMSG_CODIGO_INSUMO_MAXIMO As String = "O código do insumo deve ter no máximo 10 caracteres."
         Public Shared edMSG_CODIGO_CAP_OBRIGATORIO As String = "O CAP deve ser informado."

@@ -2,7 +2,7 @@ Imports FluentValidation.Attributes
 
 Namespace UAUApi.Models.AcompanhamentosServicos
 <Validator(GetType(AcompanharContratoRequestValidation))> _
-Public Class AcompanharContratoRequest
+Partial Public Class AcompanharContratoRequest
 
     Public Property codigoEstrutura As String
     Public Property sequencia As String

@@ -2,17 +2,11 @@ Imports FluentValidation.Attributes
 Imports UAUApi.Models.AcompanhamentosServicos
 
 Namespace UAUApi.Models.AcompanhamentosServicos
-''' <summary>
-''' FluentValidation finds the rules for this request in AcompanharContratoRequestValidation through
-''' this attribute.
-''' </summary>
-<ValidatorAttribute(GetType(AcompanharContratoRequestValidation))>
-Public Class AcompanharContratoRequest
+Partial Public Class AcompanharContratoRequest
     Public Property empresa As String
     Public Property obra As String
     Public Property produto As Integer
     Public Property contrato As Integer
-    Public Property item As String
     Public Property servico As String
     Public Property descricaoServico As String
     ''' <summary>
@@ -20,13 +14,7 @@ Public Class AcompanharContratoRequest
     ''' dataInicio and dataFim.
     ''' </summary>
     Public Property mes As Date
-    Public Property dataInicio As Date?
-    Public Property dataFim As Date?
     Public Property usuario As String
-    Public Property qtde As Double
-    Public Property sequencia As String
-    Public Property codigoEstrutura As String
-    Public Property orcamento As Integer
     Public Property contratoVinculado As Integer
     Public Property ordem As Integer
     Public Property etapa As String

@@ -28,8 +28,8 @@ Namespace UAUApi.Models.Composicoes
         Sub New()
             ' VB string "=" treats Nothing as equal to "", so the rule runs for a missing or empty
             ' descricao. NotEmpty then fails, which makes descricao required.
-            [When](Function(c As UAUApi.Models.Composicoes.ComposicaoRequest) c.descricao = "", Sub()
-                                                                                                  RuleFor(Function(c As UAUApi.Models.Composicoes.ComposicaoRequest) c.descricao) _
+            [When](Function(c As ComposicaoRequest) c.descricao = "", Sub()
+                                                                                                  RuleFor(Function(c As ComposicaoRequest) c.descricao) _
                                                                                                       .NotEmpty().
                                                                                                         WithMessage("A descrição da composição deve ser informada.")
                                                                                               End Sub)
@@ -49,8 +49,8 @@ Namespace UAUApi.Models.Composicoes
         Sub New()
             ' Same pattern as ComposicaoRequestValidation: a missing or empty filtro fails
             ' NotEmpty.
-            [When](Function(c As UAUApi.Models.Composicoes.ComposicaoComFiltroRequest) c.filtro = "", Sub()
-                                                                                                        RuleFor(Function(c As UAUApi.Models.Composicoes.ComposicaoComFiltroRequest) c.filtro) _
+            [When](Function(c As ComposicaoComFiltroRequest) c.filtro = "", Sub()
+                                                                                                        RuleFor(Function(c As ComposicaoComFiltroRequest) c.filtro) _
                                                                                                       .NotEmpty().
                                                                                                         WithMessage("O filtro para a consulta deve ser informado.")
                                                                                                     End Sub)

@@ -5,7 +5,7 @@ Namespace UAUApi.Models.Medicao
     ''' Query filters for complete measurements. Empresa is required, and the other fields narrow or
     ''' replace the contract filter.
     ''' </summary>
-    Public Class ConsultarMedicaoCompletaRequest
+    Partial Public Class ConsultarMedicaoCompletaRequest
         Public Property Empresa As Short
         Public Property Contrato As Integer
 

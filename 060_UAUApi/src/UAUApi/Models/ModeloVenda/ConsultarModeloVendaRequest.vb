@@ -19,7 +19,7 @@ Namespace UAUApi.Models.ModeloVenda
         Public Sub New()
             ' NotNull cannot fail on an Integer. A value of 0 gets 'não pode estar em branco', and
             ' -5 gets 'deve ser maior que 0'.
-            RuleFor(Function(x) x.codModeloVenda).Cascade(CascadeMode.StopOnFirstFailure).NotNull().WithMessage("O código do modelo de venda não pode estar vazio.").NotEmpty().WithMessage("O código do modelo de venda não pode estar em branco.").GreaterThan(Of ConsultarModeloVendaRequest, Integer)(0).
+            RuleFor(Function(x) x.codModeloVenda).Cascade(CascadeMode.StopOnFirstFailure).NotNull().WithMessage("O código do modelo de venda não pode estar vazio.").NotEmpty().WithMessage("O código do modelo de venda não pode estar em branco.").GreaterThan(0).
                     WithMessage("O código do modelo de venda deve ser maior que 0.")
         End Sub
 

@@ -7,7 +7,7 @@ Namespace UAUApi.Models.ModeloVenda
     ''' Omitted numeric fields arrive as 0 because they are value types. The validator below rejects
     ''' 0 for the codes and the sale number.
     ''' </summary>
-    Public Class MontarModeloRenegociacaoRequest
+    Partial Public Class MontarModeloRenegociacaoRequest
 
         Public Property codModeloVenda As Integer
 

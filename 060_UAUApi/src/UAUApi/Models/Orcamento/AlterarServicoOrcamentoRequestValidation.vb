@@ -12,9 +12,9 @@ Namespace UAUApi.Models.Orcamento
 
             [When](Function(c) Not IsNothing(c.empresa) And IsNothing(c.codExternoIntegracao),
             Sub()
-                ' The type arguments fix the comparison to Short, so a supplied company code must
+                ' 0S fixes the comparison to Short, so a supplied company code must
                 ' be 1 or more.
-                RuleFor(Function(c) c.empresa).GreaterThan(Of AlterarServicoOrcamentoRequest, Short)(0).WithMessage("O código da empresa é inválido.")
+                RuleFor(Function(c) c.empresa).GreaterThan(0S).WithMessage("O código da empresa é inválido.")
             End Sub)
 
             [When](Function(c) IsNothing(c.obra) And IsNothing(c.codExternoIntegracao),

@@ -86,17 +86,8 @@ Namespace UAUApi.Models.PedidoCompra
         Private newPropertyValue As String
     End Class
 
-    #If False Then ' repeat of DadosItemPedidoCompraContratoMaterial; the copy in DadosItemPedidoCompraContratoMaterial.vb is built
     <Validator(GetType(DadosItemPedidoCompraContratoMaterialValidation))>
-    Public Class DadosItemPedidoCompraContratoMaterial
-        <Required> Public Property codigoInsumo As String
-        <Required> Public Property CAP As String
-        Public Property CategoriaMovimentacaoFinanceira As String
-        <Required> Public Property unidade As String
-        <Required> Public Property controleEstoque As Integer
-        <Required> Public Property dataEntrega As Date
-        <Required> Public Property quantidade As Double
-        Public Property precoOrcado As Double
+    Partial Public Class DadosItemPedidoCompraContratoMaterial
         Public Property observacao As String
         Public Property especificacao As String
         ''' <summary>
@@ -106,7 +97,6 @@ Namespace UAUApi.Models.PedidoCompra
         Public Property codJustificativa As Integer
         Public Property justificativa As String
     End Class
-    #End If
 
     <Validator(GetType(DadosItemPedidoCompraServicoValidation))>
     Public Class DadosItemPedidoCompraServico

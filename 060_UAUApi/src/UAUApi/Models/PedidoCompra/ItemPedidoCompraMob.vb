@@ -53,7 +53,7 @@ Public Class ItemPedidoCompraMob
 
     Public Property contratoPl As Integer
 
-    Public Property listaVinculo As List(Of UAU.ContratosVendas.AppServices.DadosVinculoItemPedidoCompra)
+    Public Property listaVinculo As List(Of DadosVinculoItemPedidoCompra)
 
 End Class
 End Namespace

@@ -41,71 +41,71 @@ Public Class PedidoCompraMob
             Select Case TipoPedido
 
                 Case 0
-                    Return New UAU.ContratosVendas.AppServices.GerarPedidoDeCompraDoTipoMaterialRequest With {
+                    Return New GerarPedidoDeCompraDoTipoMaterialRequest With {
                         .dadosPedido = GetDadosPedido(),
                         .listaDadosItemPedido = GetItemsPedido()
                     }
 
                 Case 1
-                    Return New UAU.ContratosVendas.AppServices.GerarPedidoDeCompraDoTipoAdiantamentoRequest With {
+                    Return New GerarPedidoDeCompraDoTipoAdiantamentoRequest With {
                         .dadosPedido = GetDadosPedido(),
                         .listaDadosItemPedido = GetItemsPedido(),
                         .numeroContrato = numeroContrato
                     }
 
                 Case 2
-                    Return New UAU.ContratosVendas.AppServices.GerarPedidoDeCompraDoTipoServicoRequest With {
+                    Return New GerarPedidoDeCompraDoTipoServicoRequest With {
                         .dadosPedido = GetDadosPedido(),
                         .listaDadosItemPedido = GetItemsPedido()
                     }
 
                 Case 3
-                    Return New UAU.ContratosVendas.AppServices.GerarPedidoDeCompraDoTipoPatrimonioRequest With {
+                    Return New GerarPedidoDeCompraDoTipoPatrimonioRequest With {
                         .dadosPedido = GetDadosPedido(),
                         .listaDadosItemPedido = GetItemsPedido()
                     }
 
                 Case 4
-                    Return New UAU.ContratosVendas.AppServices.GerarPedidoDeCompraDoTipoContratoMaterialRequest With {
+                    Return New GerarPedidoDeCompraDoTipoContratoMaterialRequest With {
                         .dadosPedido = GetDadosPedido(),
                         .listaDadosItemPedido = GetItemsPedido()
                     }
                 Case 6
-                    Return New UAU.ContratosVendas.AppServices.GerarPedidoDeCompraDoTipoEmergencialRequest With {
+                    Return New GerarPedidoDeCompraDoTipoEmergencialRequest With {
                         .dadosPedido = GetDadosPedido(),
                         .listaDadosItemPedido = GetItemsPedido()
                     }
 
                 Case 7
-                    Return New UAU.ContratosVendas.AppServices.GerarPedidoDeCompraDoTipoMaterialRequest With {
+                    Return New GerarPedidoDeCompraDoTipoMaterialRequest With {
                         .dadosPedido = GetDadosPedido(),
                         .listaDadosItemPedido = GetItemsPedido()
                     }
 
                 Case 9
-                    Return New UAU.ContratosVendas.AppServices.GerarPedidoDeCompraDoTipoRegularizacaoRequest With {
+                    Return New GerarPedidoDeCompraDoTipoRegularizacaoRequest With {
                         .dadosPedido = GetDadosPedido(),
                         .listaDadosItemPedido = GetItemsPedido()
                     }
 
                 Case 10
-                    Return New UAU.ContratosVendas.AppServices.GerarPedidoDeCompraDoTipoComplementoRequest With {
+                    Return New GerarPedidoDeCompraDoTipoComplementoRequest With {
                         .dadosPedido = GetDadosPedido(),
                         .listaDadosItemPedido = GetItemsPedido()
                     }
 
                 Case 11
-                    Return New UAU.ContratosVendas.AppServices.GerarPedidoDeCompraDoTipoServicoEmergencialRequest With {
+                    Return New GerarPedidoDeCompraDoTipoServicoEmergencialRequest With {
                         .dadosPedido = GetDadosPedido(),
                         .listaDadosItemPedido = GetItemsPedido()
                     }
                 Case 12
-                    Return New UAU.ContratosVendas.AppServices.GerarPedidoDeCompraDoTipoServicoRegularizacaoRequest With {
+                    Return New GerarPedidoDeCompraDoTipoServicoRegularizacaoRequest With {
                         .dadosPedido = GetDadosPedido(),
                         .listaDadosItemPedido = GetItemsPedido()
                     }
                 Case 13
-                    Return New UAU.ContratosVendas.AppServices.GerarPedidoDeCompraDoTipoServicoComplementoRequest With {
+                    Return New GerarPedidoDeCompraDoTipoServicoComplementoRequest With {
                         .dadosPedido = GetDadosPedido(),
                         .listaDadosItemPedido = GetItemsPedido()
                     }
@@ -126,8 +126,8 @@ Public Class PedidoCompraMob
     ''' <summary>
     ''' Header fields shared by every order type. TipoPedido and numeroContrato are not part of it.
     ''' </summary>
-    Private Function GetDadosPedido() As UAU.ContratosVendas.AppServices.DadosPedidoCompra
-        Return New UAU.ContratosVendas.AppServices.DadosPedidoCompra With {
+    Private Function GetDadosPedido() As DadosPedidoCompra
+        Return New DadosPedidoCompra With {
             .codigoEmpresa = codigoEmpresa,
             .codigoObra = codigoObra,
             .considerarVinculoSemSaldoMes = considerarVinculoSemSaldoMes,
@@ -151,7 +151,7 @@ Public Class PedidoCompraMob
                 ' current month. Otherwise mesPl is parsed by CDate under the current culture, and
                 ' text it can't parse throws. The result is sent as "MM/yyyy" text. dataInicio
                 ' loses its time of day.
-                Return itemsPedidosCompra.Select(Function(i) New UAU.ContratosVendas.AppServices.DadosItemPedidoCompraServico With {
+                Return itemsPedidosCompra.Select(Function(i) New DadosItemPedidoCompraServico With {
                     .codigoServico = i.codigoServico,
                     .CAP = i.CAP,
                     .CategoriaMovimentacaoFinanceira = i.CategoriaMovimentacaoFinanceira,
@@ -173,7 +173,7 @@ Public Class PedidoCompraMob
             ' Contract material items carry no codDepreciacao, listaVinculo or planejado.
             Case 4
 
-                Return itemsPedidosCompra.Select(Function(i) New UAU.ContratosVendas.AppServices.DadosItemPedidoCompraContratoMaterial With {
+                Return itemsPedidosCompra.Select(Function(i) New DadosItemPedidoCompraContratoMaterial With {
                     .codigoInsumo = i.codigoInsumo,
                     .CAP = i.CAP,
                     .CategoriaMovimentacaoFinanceira = i.CategoriaMovimentacaoFinanceira,
@@ -191,7 +191,7 @@ Public Class PedidoCompraMob
 
                 ' Here mesPl gets no default, so it must convert with CDate. planejado is False
                 ' only when it converts to Date.MinValue.
-                Return itemsPedidosCompra.Select(Function(i) New UAU.ContratosVendas.AppServices.DadosItemPedidoCompra With {
+                Return itemsPedidosCompra.Select(Function(i) New DadosItemPedidoCompra With {
                     .codigoInsumo = i.codigoInsumo,
                     .CAP = i.CAP,
                     .CategoriaMovimentacaoFinanceira = i.CategoriaMovimentacaoFinanceira,

@@ -7,7 +7,7 @@ Namespace UAUApi.Models.Planejamento
     ''' <summary>
     ''' Consulta dos serviços planejamento integrado
     ''' </summary>
-    Public Class ConsultarServicoPlanejamentoIntegrado
+    Partial Public Class ConsultarServicoPlanejamentoIntegrado
 
         ''' <summary>
         ''' Código externo do serviço

@@ -1,7 +1,7 @@
 Imports FluentValidation
 
 Namespace UAUApi.Models.ProcessoPagamento
-Public Class IntegrarProcessoPagamentoUAUWSRequest
+Partial Public Class IntegrarProcessoPagamentoUAUWSRequest
     Public xml_proc As String
 End Class
 

@@ -1,7 +1,7 @@
 Imports FluentValidation
 
 Namespace UAUApi.Models.ProcessoPagamento
-Public Class RetornarParcelasDVQRequest
+Partial Public Class RetornarParcelasDVQRequest
 
     Public Empresa As Integer
     Public Obra As String

@@ -10,22 +10,18 @@ Namespace UAUApi.Models.Recebiveis
     End Class
 
     ''' <summary>
-    ''' Filled through IRetornoDadosPadraoCobranca. Cnpj is the only property here that is not part
-    ''' of that interface.
+    ''' Filled through IRetornoDadosPadraoCobranca.
     ''' </summary>
     Public Class PadraoCobranca
         Implements IRetornoDadosPadraoCobranca
 
         Public Property CodigoEmpresa As Integer Implements IRetornoDadosPadraoCobranca.CodigoEmpresa
-        Public Property Cnpj As String
+        Public Property Cnpj As String Implements IRetornoDadosPadraoCobranca.Cnpj
         Public Property DescricaoEmpresa As String Implements IRetornoDadosPadraoCobranca.DescricaoEmpresa
         Public Property NumPadraoCobranca As Integer Implements IRetornoDadosPadraoCobranca.NumPadraoCobranca
         Public Property DescPadraoCobranca As String Implements IRetornoDadosPadraoCobranca.DescPadraoCobranca
         Public Property Status As Short Implements IRetornoDadosPadraoCobranca.Status
-        ''' <summary>
-        ''' The property name differs from the interface member it implements, Banco.
-        ''' </summary>
-        Public Property CodBanco As Integer Implements IRetornoDadosPadraoCobranca.Banco
+        Public Property CodBanco As Integer Implements IRetornoDadosPadraoCobranca.CodBanco
         Public Property DescBanco As String Implements IRetornoDadosPadraoCobranca.DescBanco
         Public Property Conta As String Implements IRetornoDadosPadraoCobranca.Conta
         Public Property DescConta As String Implements IRetornoDadosPadraoCobranca.DescConta

@@ -45,7 +45,7 @@ Namespace UAUApi.Models.Venda
 
             [When](Function(c) Not IsNothing(c.codigoEmpresa),
             Sub()
-                RuleFor(Function(c) c.codigoEmpresa).GreaterThan(Nothing).WithMessage("O codigo da empresa deve ser numerico e maior que zero.")
+                RuleFor(Function(c) c.codigoEmpresa).GreaterThan(0S).WithMessage("O codigo da empresa deve ser numerico e maior que zero.")
 
             End Sub)
 
@@ -58,7 +58,7 @@ Namespace UAUApi.Models.Venda
 
             [When](Function(c) Not IsNothing(c.numeroVenda),
             Sub()
-                RuleFor(Function(c) c.numeroVenda).GreaterThan(Nothing).WithMessage("O numero da venda deve ser numerico e maior que zero.")
+                RuleFor(Function(c) c.numeroVenda).GreaterThan(0).WithMessage("O numero da venda deve ser numerico e maior que zero.")
 
             End Sub)
 

@@ -11,9 +11,7 @@ Namespace UAUApi.Models.Venda
         Sub New()
             ' Under Continue, 0 gets both the NotEmpty and GreaterThan messages; a negative gets
             ' only GreaterThan.
-            RuleFor(Function(x)
-                        Return x.Empresa
-                    End Function).
+            RuleFor(Function(x) x.Empresa).
             Cascade(CascadeMode.Continue).
             NotNull.WithMessage("O código da empresa precisa ser informado.").
             NotEmpty().WithMessage("O código da empresa não deve estar vazio.").
@@ -21,41 +19,31 @@ Namespace UAUApi.Models.Venda
 
             ' Nothing reports both the NotNull and NotEmpty messages. Up to 5 characters are
             ' accepted.
-            RuleFor(Function(x)
-                        Return x.Obra
-                    End Function).
+            RuleFor(Function(x) x.Obra).
             Cascade(CascadeMode.Continue).
             NotNull.WithMessage("O código da obra precisa ser informado.").
             NotEmpty().WithMessage("O código da obra não deve estar vazio.").
             MaximumLength(5).WithMessage("O código da obra não pode ter mais que 5 caracteres.")
 
-            RuleFor(Function(x)
-                        Return x.NumeroVenda
-                    End Function).
+            RuleFor(Function(x) x.NumeroVenda).
             Cascade(CascadeMode.Continue).
             NotNull.WithMessage("O número da venda precisa ser informado.").
             NotEmpty().WithMessage("O número da venda não deve estar vazio.").
             GreaterThan(0).WithMessage("O número da venda deve ser maior que 0.")
 
-            RuleFor(Function(x)
-                        Return x.NumeroParcela
-                    End Function).
+            RuleFor(Function(x) x.NumeroParcela).
             Cascade(CascadeMode.Continue).
             NotNull.WithMessage("O número da parcela precisa ser informado.").
             NotEmpty().WithMessage("O número da parcela não deve estar vazio.").
             GreaterThan(0).WithMessage("O número da parcela deve ser maior que 0.")
 
             ' Only presence is checked; any length passes.
-            RuleFor(Function(x)
-                        Return x.TipoParcela
-                    End Function).
+            RuleFor(Function(x) x.TipoParcela).
             Cascade(CascadeMode.Continue).
             NotNull.WithMessage("O tipo de parcela deve ser informado.").
             NotEmpty().WithMessage("O tipo de parcela não deve ser estar vazio.")
 
-            RuleFor(Function(x)
-                        Return x.NumeroParcelaGeral
-                    End Function).
+            RuleFor(Function(x) x.NumeroParcelaGeral).
             Cascade(CascadeMode.Continue).
             NotNull.WithMessage("O número da parcela geral precisa ser informado.").
             NotEmpty().WithMessage("O número da parcela geral não deve estar vazio.").

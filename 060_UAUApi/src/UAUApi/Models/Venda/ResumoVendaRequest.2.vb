@@ -101,7 +101,7 @@ Namespace UAUApi.Models.Venda
     ''' Every field except codigoObra is a value type, so an unset field keeps its default: 0, False
     ''' or DateTime.MinValue.
     ''' </summary>
-    Public Class ResumoVendaRequest
+    Partial Public Class ResumoVendaRequest
 
         Public Property codigoEmpresa As Integer
         Public Property codigoObra As String

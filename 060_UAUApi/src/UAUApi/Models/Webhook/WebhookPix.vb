@@ -39,7 +39,7 @@ Namespace UAUApi.Models.Webhook
         ''' infoPagador carry no such check.
         ''' </summary>
         <Required(ErrorMessage:="EndToEndId e obrigatório")>
-        Public Property entToEndId As String
+        Public Property entToEndId As String Implements IPixNotificacaoRecebimentoItau.entToEndId
             Get
                 Return _endToEndId
             End Get
@@ -50,7 +50,7 @@ Namespace UAUApi.Models.Webhook
 
         Private _txid As String
         <Required(ErrorMessage:="TxId e obrigatório")>
-        Public Property txtId As String
+        Public Property txtId As String Implements IPixNotificacaoRecebimentoItau.txtId
             Get
                 Return _txid
             End Get

@@ -153,11 +153,11 @@ Namespace EFDREINF.Comunicacao.Servicos
 
         End Function
 
-        Public Function DeserializaInfoContribuinte(consulta As System.Xml.XmlElement) As Classes.Contribuinte.Reinf
+        Public Function DeserializaInfoContribuinte(consulta As System.Xml.XmlElement) As Eventos.Classes.Contribuinte.Reinf
 
             Try
                 Dim ReinfBase As New ReinfBase
-                Dim Reinf As New Classes.Contribuinte.Reinf
+                Dim Reinf As New Eventos.Classes.Contribuinte.Reinf
                 Reinf = ReinfBase.Deserializa(consulta, Reinf)
 
                 Return Reinf

@@ -6,6 +6,12 @@ Namespace MDFe.ClassesEventos.Modelo
 Public Class Cancelamento
     Inherits EventoMDFe
 
+    Public Overrides ReadOnly Property TipoEvento As Eventos.Base.InfoEventoMDFe
+        Get
+            Return New Eventos.Base.Evento().Cancelamento
+        End Get
+    End Property
+
     ''' <summary>
     ''' Cancellation reuses the authorization protocol stored on the manifest, so the manifest must
     ''' already have one.

@@ -7,6 +7,12 @@ Namespace MDFe.ClassesEventos.Modelo
     Partial Public Class Manifesto
         Inherits EventoMDFe
 
+        Public Overrides ReadOnly Property TipoEvento As Eventos.Base.InfoEventoMDFe
+            Get
+                Return New Eventos.Base.Evento().Manifesto
+            End Get
+        End Property
+
         Public Overrides Function RetornarEventoPreenchido(manifesto As ManifestoEletronicoInfo) As Object
             Try
 

@@ -295,7 +295,7 @@ Namespace NFSe.Modelos.XTROnline
         ''' <summary>
         ''' Mapeia uma RPS do sistema para o modelo XTR Online
         ''' </summary>
-        Protected Overridable Function MapearRpsParaXTROnline(rps As NotaFiscal) As XTROnlineModel
+        Protected Overridable Function MapearRpsParaXTROnline(rps As Talledex.NotaFiscal) As XTROnlineModel
             Dim modelo As New XTROnlineModel()
 
             ' Número da RPS

@@ -59,9 +59,12 @@ Namespace Global.Talledex.UAU.Fiscal
     Public Class tcCompNfse
 
         <System.Xml.Serialization.XmlElementAttribute(Order:=0)>  _
-        Public Property NfseCancelamento As tcCancelamentoNfse
+        Public Property Nfse As tcNfse
 
         <System.Xml.Serialization.XmlElementAttribute(Order:=1)>  _
+        Public Property NfseCancelamento As tcCancelamentoNfse
+
+        <System.Xml.Serialization.XmlElementAttribute(Order:=2)>  _
         Public Property NfseSubstituicao As tcSubstituicaoNfse
     End Class
 

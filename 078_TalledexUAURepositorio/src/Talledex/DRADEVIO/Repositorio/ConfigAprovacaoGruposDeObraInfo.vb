@@ -1,9 +1,9 @@
 Imports Talledex.UAU.Repositorio
 Imports System
 Imports System.Data.SqlClient
-Imports Talledex.DRADEVIO.DAL
+Imports Talledex.UAU.DAL
 
-Namespace Global.Talledex.DRADEVIO.Repositorio
+Namespace Global.Talledex.UAU.Repositorio
 
 ''' <summary>
 ''' The COM dual interface is generated from this class's public members in declaration order.
@@ -11,7 +11,7 @@ Namespace Global.Talledex.DRADEVIO.Repositorio
 ''' </summary>
 <System.Runtime.InteropServices.ClassInterface(System.Runtime.InteropServices.ClassInterfaceType.AutoDual)> _
 Public Class ConfigAprovacaoGruposDeObraInfo
-    Inherits Talledex.DRADEVIO.DAL.Info
+    Inherits Talledex.UAU.DAL.Info
 
     #Region "Private Members"
     ''' <summary>
@@ -189,14 +189,14 @@ Public Class ConfigAprovacaoGruposDeObraInfo
     #End Region
 
     #Region "Query"
-    private _columnNames As Talledex.DRADEVIO.Repositorio._ConfigAprovacaoGruposDeObra.ConfigAprovacaoGruposDeObraColumnNames
+    private _columnNames As Talledex.UAU.Repositorio._ConfigAprovacaoGruposDeObra.ConfigAprovacaoGruposDeObraColumnNames
     ''' <summary>
     ''' The column-name object is created on the first call, and the same instance is returned to
     ''' every later call on this object.
     ''' </summary>
-    Public Overloads Function ColumnNames() As Talledex.DRADEVIO.Repositorio._ConfigAprovacaoGruposDeObra.ConfigAprovacaoGruposDeObraColumnNames
+    Public Overloads Function ColumnNames() As Talledex.UAU.Repositorio._ConfigAprovacaoGruposDeObra.ConfigAprovacaoGruposDeObraColumnNames
         If (_columnNames Is Nothing) Then
-            _columnNames = New Talledex.DRADEVIO.Repositorio._ConfigAprovacaoGruposDeObra.ConfigAprovacaoGruposDeObraColumnNames()
+            _columnNames = New Talledex.UAU.Repositorio._ConfigAprovacaoGruposDeObra.ConfigAprovacaoGruposDeObraColumnNames()
         End If
         Return _columnNames
     End Function

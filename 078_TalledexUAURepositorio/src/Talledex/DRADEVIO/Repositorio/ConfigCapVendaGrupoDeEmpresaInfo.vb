@@ -1,9 +1,9 @@
 Imports Talledex.UAU.Repositorio
 Imports System
 Imports System.Data.SqlClient
-Imports Talledex.DRADEVIO.DAL
+Imports Talledex.UAU.DAL
 
-Namespace Global.Talledex.DRADEVIO.Repositorio
+Namespace Global.Talledex.UAU.Repositorio
 
 ''' <summary>
 ''' The COM dual interface follows the public members and their order, so changing either changes
@@ -11,7 +11,7 @@ Namespace Global.Talledex.DRADEVIO.Repositorio
 ''' </summary>
 <System.Runtime.InteropServices.ClassInterface(System.Runtime.InteropServices.ClassInterfaceType.AutoDual)> _
 Public Class ConfigCapVendaGrupoDeEmpresaInfo
-    Inherits Talledex.DRADEVIO.DAL.Info
+    Inherits Talledex.UAU.DAL.Info
 
     #Region "Private Members"
     ''' <summary>
@@ -81,13 +81,13 @@ Public Class ConfigCapVendaGrupoDeEmpresaInfo
     #End Region
 
     #Region "Query"
-    private _columnNames As Talledex.DRADEVIO.Repositorio._ConfigCapVendaGrupoDeEmpresa.ConfigCapVendaGrupoDeEmpresaColumnNames
+    private _columnNames As Talledex.UAU.Repositorio._ConfigCapVendaGrupoDeEmpresa.ConfigCapVendaGrupoDeEmpresaColumnNames
     ''' <summary>
     ''' Created on the first call, then the same instance is returned for the life of this object.
     ''' </summary>
-    Public Overloads Function ColumnNames() As Talledex.DRADEVIO.Repositorio._ConfigCapVendaGrupoDeEmpresa.ConfigCapVendaGrupoDeEmpresaColumnNames
+    Public Overloads Function ColumnNames() As Talledex.UAU.Repositorio._ConfigCapVendaGrupoDeEmpresa.ConfigCapVendaGrupoDeEmpresaColumnNames
         If (_columnNames Is Nothing) Then
-            _columnNames = New Talledex.DRADEVIO.Repositorio._ConfigCapVendaGrupoDeEmpresa.ConfigCapVendaGrupoDeEmpresaColumnNames()
+            _columnNames = New Talledex.UAU.Repositorio._ConfigCapVendaGrupoDeEmpresa.ConfigCapVendaGrupoDeEmpresaColumnNames()
         End If
         Return _columnNames
     End Function

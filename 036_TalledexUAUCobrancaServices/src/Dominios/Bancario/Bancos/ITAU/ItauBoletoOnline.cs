@@ -25,7 +25,7 @@ namespace Talledex.UAU.Cobranca.Services.Dominios.Bancario.Bancos.ITAU
         public void GerarChavesRSA()
         {
             var CSR = new CSRCobrancaPix();
-            CSRCobrancaPix.InfoCertificado infoCert = CSR.GerarParChavesPrivadaEPublica(CSRCobrancaPix.RsaKeyLength.Length2048);
+            CSRCobrancaPix.InfoCertificado infoCert = CSR.GerarParChavesPrivadaEPublica(CSRCobrancaPix.RsaKeyLength.Length2048Bits);
             SalvarChaves(infoCert.PublicKey, infoCert.PrivateKey);
             
             return;

@@ -4,7 +4,7 @@ using System.Collections.Generic;
 
 using Dao = Talledex.UAU.Repositorio;
 using DTO = Talledex.UAU.Cobranca.Services.Modelos;
-using ContextoSeguranca = Talledex.UAU.Helpers.Sistema.UAUInfra.ContextoSeguranca;
+using static Talledex.UAU.Helpers.Sistema.UAUInfra;
 
 using Talledex.UAU.Cobranca.Services.Interfaces;
 using Talledex.UAU.DAL;

@@ -12,7 +12,7 @@ Public Class EFDReinf
    Public Property evtEspDesportivo() As ReinfEvtEspDesportivo
 
    <XmlElementAttribute(Namespace:="http://www.w3.org/2000/09/xmldsig#")>
-   Public Property Signature() As Fiscal.Certificado.SignatureType
+   Public Property Signature() As Global.Talledex.UAU.Fiscal.Certificado.SignatureType
 
 End Class
 

@@ -31,7 +31,7 @@ Public Class Reinf
    ''' Placed in the XML Signature namespace so it forms a standard xmldsig Signature element.
    ''' </summary>
    <XmlElement(Namespace:="http://www.w3.org/2000/09/xmldsig#")>
-   Public Property Signature As Fiscal.Certificado.SignatureType
+   Public Property Signature As Global.Talledex.UAU.Fiscal.Certificado.SignatureType
 
 End Class
 End Namespace

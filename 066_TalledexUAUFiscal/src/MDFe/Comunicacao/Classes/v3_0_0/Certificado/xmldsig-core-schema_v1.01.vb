@@ -143,7 +143,7 @@ Namespace MDFe.Comunicacao.Classes.v3_0_0.Certificado
         ''' An enum written as an attribute. Its XML text comes from the enum's members, so changing
         ''' them changes the output.
         ''' </summary>
-        Private _Algorithm As Talledex.UAU.Fiscal.MDFe.Comunicacao.Classes.v3_0_0.Enumeradores.TTransformURI
+        Private _Algorithm As Global.Talledex.UAU.Fiscal.Certificado.TTransformURI
         
         Private _AlgorithmSpecified As Boolean
         
@@ -187,7 +187,7 @@ Namespace MDFe.Comunicacao.Classes.v3_0_0.Certificado
         
         '''<remarks/>
         <System.Xml.Serialization.XmlAttributeAttribute()>  _
-        Public Property Algorithm() As Talledex.UAU.Fiscal.MDFe.Comunicacao.Classes.v3_0_0.Enumeradores.TTransformURI
+        Public Property Algorithm() As Global.Talledex.UAU.Fiscal.Certificado.TTransformURI
             Get
                 Return Me._Algorithm
             End Get

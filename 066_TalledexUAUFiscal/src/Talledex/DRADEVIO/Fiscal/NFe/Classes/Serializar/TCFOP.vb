@@ -2,7 +2,7 @@ Imports Talledex.UAU.Fiscal
 Imports System.Xml.Serialization
 
 
-Namespace Global.Talledex.DRADEVIO.Fiscal.NFe.Classes.Serializar
+Namespace NFe.Classes.Serializar
 
     ''' <summary>
     ''' Operation codes accepted for the CFOP field. Each code is carried twice: as the member's

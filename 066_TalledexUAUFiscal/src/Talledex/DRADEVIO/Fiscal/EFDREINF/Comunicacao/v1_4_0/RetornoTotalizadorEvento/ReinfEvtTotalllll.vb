@@ -3,7 +3,7 @@ Imports System.ComponentModel
 Imports System.Web.Services
 Imports System.Xml.Serialization
 
-Namespace Global.Talledex.DRADEVIO.Fiscal.EFDREINF.Comunicacao.v1_4_0.RetornoTotalizadorEvento
+Namespace Global.Talledex.UAU.Fiscal.EFDREINF.Comunicacao.v1_4_0.RetornoTotalizadorEvento
     
     ''' <summary>
     ''' Totals block read back for one evtTotal event. AnonymousType means this type has no schema

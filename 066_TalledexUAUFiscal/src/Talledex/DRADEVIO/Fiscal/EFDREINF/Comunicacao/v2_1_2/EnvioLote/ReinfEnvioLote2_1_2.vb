@@ -3,7 +3,7 @@ Imports System.ComponentModel
 Imports System.Xml.Serialization
 Imports System.Web.Services
 
-Namespace Global.Talledex.DRADEVIO.Fiscal.EFDREINF.Comunicacao.v2_1_2.EnvioLote
+Namespace Global.Talledex.UAU.Fiscal.EFDREINF.Comunicacao.v2_1_2.EnvioLote
 	''' <summary>
 	''' Root element Reinf in the envioLoteEventos v2_01_02 namespace. IsNullable False means a null
 	''' root is never written with xsi:nil.
@@ -39,10 +39,10 @@ Namespace Global.Talledex.DRADEVIO.Fiscal.EFDREINF.Comunicacao.v2_1_2.EnvioLote
 
 	Public Class ReinfEnvioLoteEventos
 
-		Private _ideContribuinte As Global.Talledex.DRADEVIO.Fiscal.EFDREINF.Eventos.Classes.Tipos.TIdeContribuinte
+		Private _ideContribuinte As Global.Talledex.UAU.Fiscal.EFDREINF.Eventos.Classes.Tipos.TIdeContribuinte
 		Private _ideContribuinteSpecified As Boolean
 
-		Private _ideTransmissor As Global.Talledex.DRADEVIO.Fiscal.EFDREINF.Comunicacao.Tipos.TIdeTransmissor
+		Private _ideTransmissor As Global.Talledex.UAU.Fiscal.EFDREINF.Comunicacao.Tipos.TIdeTransmissor
 		Private _ideTransmissorSpecified As Boolean
 
 		Private _evento As ReinfLoteEventos
@@ -63,11 +63,11 @@ Namespace Global.Talledex.DRADEVIO.Fiscal.EFDREINF.Comunicacao.v2_1_2.EnvioLote
 		End Sub
 
 
-		Public Property ideContribuinte() As Global.Talledex.DRADEVIO.Fiscal.EFDREINF.Eventos.Classes.Tipos.TIdeContribuinte
+		Public Property ideContribuinte() As Global.Talledex.UAU.Fiscal.EFDREINF.Eventos.Classes.Tipos.TIdeContribuinte
 			Get
 				Return Me._ideContribuinte
 			End Get
-			Set(ByVal value As Global.Talledex.DRADEVIO.Fiscal.EFDREINF.Eventos.Classes.Tipos.TIdeContribuinte)
+			Set(ByVal value As Global.Talledex.UAU.Fiscal.EFDREINF.Eventos.Classes.Tipos.TIdeContribuinte)
 				Me._ideContribuinte = value
 			End Set
 		End Property
@@ -82,11 +82,11 @@ Namespace Global.Talledex.DRADEVIO.Fiscal.EFDREINF.Comunicacao.v2_1_2.EnvioLote
 			End Set
 		End Property
 
-		Public Property ideTransmissor() As Global.Talledex.DRADEVIO.Fiscal.EFDREINF.Comunicacao.Tipos.TIdeTransmissor
+		Public Property ideTransmissor() As Global.Talledex.UAU.Fiscal.EFDREINF.Comunicacao.Tipos.TIdeTransmissor
 			Get
 				Return Me._ideTransmissor
 			End Get
-			Set(ByVal value As Global.Talledex.DRADEVIO.Fiscal.EFDREINF.Comunicacao.Tipos.TIdeTransmissor)
+			Set(ByVal value As Global.Talledex.UAU.Fiscal.EFDREINF.Comunicacao.Tipos.TIdeTransmissor)
 				Me._ideTransmissor = value
 			End Set
 		End Property
@@ -151,7 +151,7 @@ Namespace Global.Talledex.DRADEVIO.Fiscal.EFDREINF.Comunicacao.v2_1_2.EnvioLote
 	System.Xml.Serialization.XmlTypeAttribute(AnonymousType:=True, [Namespace]:="http://www.reinf.esocial.gov.br/schemas/envioLoteEventos/v2_01_02")> _
 	Public Class ReinfLoteEventos
 
-		Private eventoField As System.Collections.Generic.List(Of Global.Talledex.DRADEVIO.Fiscal.EFDREINF.Comunicacao.Tipos.TArquivoReinf)
+		Private eventoField As System.Collections.Generic.List(Of Global.Talledex.UAU.Fiscal.EFDREINF.Comunicacao.Tipos.TArquivoReinf)
 
 		Private _eventoSpecified As Boolean
 
@@ -160,16 +160,16 @@ Namespace Global.Talledex.DRADEVIO.Fiscal.EFDREINF.Comunicacao.v2_1_2.EnvioLote
 		''' evento element with no wrapper, and the serializer adds read items to this same list.
 		''' </summary>
 		Public Sub New()
-			Me.eventoField = New System.Collections.Generic.List(Of Global.Talledex.DRADEVIO.Fiscal.EFDREINF.Comunicacao.Tipos.TArquivoReinf)
+			Me.eventoField = New System.Collections.Generic.List(Of Global.Talledex.UAU.Fiscal.EFDREINF.Comunicacao.Tipos.TArquivoReinf)
 			eventoSpecified = True
 		End Sub
 
 		<System.Xml.Serialization.XmlElementAttribute("evento", Order:=0)>
-		Public Property evento() As System.Collections.Generic.List(Of Global.Talledex.DRADEVIO.Fiscal.EFDREINF.Comunicacao.Tipos.TArquivoReinf)
+		Public Property evento() As System.Collections.Generic.List(Of Global.Talledex.UAU.Fiscal.EFDREINF.Comunicacao.Tipos.TArquivoReinf)
 			Get
 				Return Me.eventoField
 			End Get
-			Set(ByVal value As System.Collections.Generic.List(Of Global.Talledex.DRADEVIO.Fiscal.EFDREINF.Comunicacao.Tipos.TArquivoReinf))
+			Set(ByVal value As System.Collections.Generic.List(Of Global.Talledex.UAU.Fiscal.EFDREINF.Comunicacao.Tipos.TArquivoReinf))
 				Me.eventoField = value
 			End Set
 		End Property

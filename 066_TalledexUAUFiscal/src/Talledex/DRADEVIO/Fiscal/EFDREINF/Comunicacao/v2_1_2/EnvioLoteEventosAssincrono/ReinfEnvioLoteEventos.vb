@@ -3,7 +3,7 @@ Imports System.ComponentModel
 Imports System.Web.Services
 Imports System.Xml.Serialization
 
-Namespace Global.Talledex.DRADEVIO.Fiscal.EFDREINF.Comunicacao.v2_1_2.EnvioLoteEventosAssincrono
+Namespace Global.Talledex.UAU.Fiscal.EFDREINF.Comunicacao.v2_1_2.EnvioLoteEventosAssincrono
 	''' <summary>
 	''' Async batch envelope in the envioLoteEventosAssincrono v1_00_00 namespace. Each Specified
 	''' flag is XmlIgnore and controls whether its matching member is written.
@@ -15,7 +15,7 @@ Namespace Global.Talledex.DRADEVIO.Fiscal.EFDREINF.Comunicacao.v2_1_2.EnvioLoteE
 	System.Xml.Serialization.XmlTypeAttribute(AnonymousType:=True, [Namespace]:="http://www.reinf.esocial.gov.br/schemas/envioLoteEventosAssincrono/v1_00_00")> _
 	Public Class ReinfEnvioLoteEventos
 
-		Private _ideContribuinte As Global.Talledex.DRADEVIO.Fiscal.EFDREINF.Eventos.Classes.Tipos.TIdeContribuinte
+		Private _ideContribuinte As Global.Talledex.UAU.Fiscal.EFDREINF.Eventos.Classes.Tipos.TIdeContribuinte
 		Private _ideContribuinteSpecified As Boolean
 
 		Private _eventos As ReinfEnvioLoteEventosEventos
@@ -30,11 +30,11 @@ Namespace Global.Talledex.DRADEVIO.Fiscal.EFDREINF.Comunicacao.v2_1_2.EnvioLoteE
 			eventosSpecified = True
 		End Sub
 
-		Public Property ideContribuinte() As Global.Talledex.DRADEVIO.Fiscal.EFDREINF.Eventos.Classes.Tipos.TIdeContribuinte
+		Public Property ideContribuinte() As Global.Talledex.UAU.Fiscal.EFDREINF.Eventos.Classes.Tipos.TIdeContribuinte
 			Get
 				Return Me._ideContribuinte
 			End Get
-			Set(ByVal value As Global.Talledex.DRADEVIO.Fiscal.EFDREINF.Eventos.Classes.Tipos.TIdeContribuinte)
+			Set(ByVal value As Global.Talledex.UAU.Fiscal.EFDREINF.Eventos.Classes.Tipos.TIdeContribuinte)
 				Me._ideContribuinte = value
 			End Set
 		End Property

@@ -1,0 +1,3 @@
+// Namespaces that files of this part import and that no part declares. Nothing of theirs is
+// used; declaring them lets those imports resolve.
+namespace SystemEmp { }

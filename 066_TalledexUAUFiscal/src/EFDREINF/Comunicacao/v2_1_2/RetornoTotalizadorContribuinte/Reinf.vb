@@ -1,0 +1,43 @@
+Imports System.Xml.Serialization
+
+Namespace EFDREINF.Comunicacao.v2_1_2.RetornoTotalizadorContribuinte
+
+    '''<remarks/>
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("xsd", "4.7.2558.0"),
+     System.SerializableAttribute(),
+     System.Diagnostics.DebuggerStepThroughAttribute(),
+     System.ComponentModel.DesignerCategoryAttribute("code"),
+     System.Xml.Serialization.XmlTypeAttribute(AnonymousType:=True, [Namespace]:="http://www.reinf.esocial.gov.br/schemas/evtTotalContrib/v2_01_02"),
+     System.Xml.Serialization.XmlRootAttribute([Namespace]:="http://www.reinf.esocial.gov.br/schemas/evtTotalContrib/v2_01_02", IsNullable:=False)>
+    Public Class Reinf
+
+        Private evtTotalContribField As ReinfEvtTotalContrib
+
+        Private signatureField As Global.Talledex.UAU.Fiscal.Certificado.SignatureType
+
+        Public Sub New()
+            MyBase.New()
+            Me.evtTotalContribField = New ReinfEvtTotalContrib()
+        End Sub
+
+        <System.Xml.Serialization.XmlElementAttribute(Order:=0)>
+        Public Property evtTotalContrib() As ReinfEvtTotalContrib
+            Get
+                Return Me.evtTotalContribField
+            End Get
+            Set(ByVal value As ReinfEvtTotalContrib)
+                Me.evtTotalContribField = value
+            End Set
+        End Property
+
+        <System.Xml.Serialization.XmlElementAttribute([Namespace]:="http://www.w3.org/2000/09/xmldsig#", Order:=1)>
+        Public Property Signature() As Global.Talledex.UAU.Fiscal.Certificado.SignatureType
+            Get
+                Return Me.signatureField
+            End Get
+            Set(ByVal value As Global.Talledex.UAU.Fiscal.Certificado.SignatureType)
+                Me.signatureField = value
+            End Set
+        End Property
+    End Class
+End Namespace

@@ -1,0 +1,43 @@
+Imports System.ServiceModel
+Imports UAUWeb_Configurador
+
+''' <summary>GerModulosSvc's update services and UauWebSER's timed job, through the configurator's own client classes.</summary>
+Public Class ServicosTests
+
+    Shared Sub New()
+        CarregarDoConfigurador()
+    End Sub
+
+    <Fact>
+    Public Sub GerModulosSvc_AtualizarUauWeb_recebe_os_sites()
+        Using New Servico("063_part", "GerModulosSvc.exe", 8733)
+            Dim cliente As New WcfAtualizarUauWebClient()
+            cliente.CriarCanalComunicacaoGerModuloSVC()
+            ' The service takes the sites, then asks the Windows service manager (which Mono lacks) whether UauWebSVC exists.
+            Dim resposta = cliente.IniciarAtualizacao({"site"}, {"api"}, {"1.0.0.1"}, {"pool"})
+            Assert.StartsWith("Ocorreu erro ao atualizar o UAUWeb Services.", resposta)
+            Assert.StartsWith("Ocorreu erro ao atualizar a UauAPI", cliente.ObterResultadoAtualizacao())
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub GerModulosSvc_AtualizarInfoUau_tenta_a_atualizacao()
+        Using New Servico("063_part", "GerModulosSvc.exe", 8732)
+            Dim canal As New DuplexChannelFactory(Of IAtualizarInfoUau)(New GerModulosCallBack(), New NetTcpBinding(SecurityMode.None),
+                                                                          New EndpointAddress("net.tcp://localhost:8732/GerModulosSvc/AtualizarInfoUau"))
+            Dim servico = canal.CreateChannel()
+            ' No InfoUau stands in the service's folder: the service reports the failed copy back as a fault.
+            Dim erro = Assert.Throws(Of FaultException(Of ExceptionDetail))(Function() servico.IniciarAtualizacao("/UPDATEINFOUAU /PO=orig /P=dest /FInfoUau.uau"))
+            Assert.StartsWith("Não foi possível realizar a atualização.", erro.Message)
+            canal.Abort()
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub UauWebSER_e_Configurador_procuram_as_APIs_a_atualizar_no_IIS()
+        ' UauWeb_Ser's timer and the configurator's "update now" button run this job; the IIS stand-in has
+        ' no sites, so nothing needs updating and the update service is not called.
+        Dim resultados = CType(GetType(AtualizadorUauWeb).GetMethod("ExecutarAtualizacaoUauWeb").Invoke(Nothing, Nothing), IEnumerable)
+        Assert.Empty(resultados)
+    End Sub
+End Class

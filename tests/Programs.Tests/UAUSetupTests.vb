@@ -1,0 +1,76 @@
+''' <summary>
+''' The setup tool's commands, each started as the README starts it (UAUSetup.exe with the command line,
+''' in a folder of made-up files; paths relative, as the tool splits its line on "/").
+''' </summary>
+Public Class UAUSetupTests
+    Private ReadOnly setup As String = Path.Combine(Saida("035_part"), "UAUSetup.exe")
+
+    Public Sub New()
+        GarantirTela()
+    End Sub
+
+    Private Shared Function PastaComArquivos() As String
+        Dim pasta = PastaTemporaria()
+        Directory.CreateDirectory(Path.Combine(pasta, "orig"))
+        Directory.CreateDirectory(Path.Combine(pasta, "dest"))
+        File.WriteAllText(Path.Combine(pasta, "orig", "leia.txt"), "conteudo")
+        ' The tool joins folder and file with "\": on Linux that names one file in the current folder.
+        File.WriteAllText(Path.Combine(pasta, "orig\comp.ocx"), "ocx")
+        Return pasta
+    End Function
+
+    <Fact>
+    Public Sub COPIARQ_copia_os_arquivos_para_o_destino()
+        Dim pasta = PastaComArquivos()
+        Rodar(pasta, setup, "/COPIARQ /ID=0 /PO=orig /P=dest /Fleia.txt")
+        Assert.Equal("conteudo", File.ReadAllText(Path.Combine(pasta, "dest", "leia.txt")))
+    End Sub
+
+    <Fact>
+    Public Sub REGCOMP_registra_o_componente_VB6_pelo_regsvr32()
+        Dim saidaTexto = Rodar(PastaComArquivos(), setup, "/REGCOMP /P=orig /Fcomp.ocx:vb6", caminho:=Saida("035_part"))
+        Assert.Contains("regsvr32 stand-in: registered orig\comp.ocx", saidaTexto)
+    End Sub
+
+    <Fact>
+    Public Sub REGCOMP_SVC_registra_pelo_GerModulosSvc()
+        Using New Servico("063_part", "GerModulosSvc.exe", 8731)
+            Dim saidaTexto = Rodar(PastaComArquivos(), setup, "/REGCOMP /SVC /P=orig /Fcomp.ocx:vb6")
+            ' Only the service's own registration reports each component; /SVC skips the local one.
+            Assert.Contains("Registrando componente comp.ocx", saidaTexto)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub SETUPSP_pede_a_instalacao_ao_GerModulosSvc()
+        Using New Servico("063_part", "GerModulosSvc.exe", 8734)
+            Dim saidaTexto = Rodar(PastaComArquivos(), setup, "/SETUPSP /PO=orig /P=dest /Asetup.exe /NSetupUAU /V1.0.0.0")
+            Assert.Contains("Analisando se o setup UAU do computador é compatível...", saidaTexto)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub REGCOMPSETUPSP_registra_so_com_o_setup_instalado()
+        Using New Servico("063_part", "GerModulosSvc.exe", 8734)
+            Dim saidaTexto = Rodar(PastaComArquivos(), setup, "/REGCOMPSETUPSP /P=orig /Fcomp.ocx:vb6 /Asetup.exe /NSetupUAU /V1.0")
+            Assert.Contains("Não foi possível registrar os componente. É necessário a instalação do SETUP UAU setup.exe", saidaTexto)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub UPDATEGERMODULOS_chega_ao_MonitorUAU()
+        Using New Servico("052_My", "MonitorUAU.exe", 8736)
+            Dim saidaTexto = Rodar(PastaComArquivos(), setup, "/UPDATEGERMODULOS /PO=orig /Fleia.txt")
+            Assert.Contains("Iniciando Atualização do UAUGerModulos", saidaTexto)
+            ' The monitor answers; here it stops at the Windows service manager, which Mono lacks.
+            Assert.Contains("ERRO: The server was unable to process the request", saidaTexto)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub UPDATEINFOUAU_para_o_servico_InfoUau_e_volta_atras()
+        Dim saidaTexto = Rodar(PastaComArquivos(), setup, "/UPDATEINFOUAU /PO=orig /P=dest /FInfoUau.uau")
+        ' Stopping the InfoUAU service needs the Windows service manager, which Mono lacks: the tool rolls back.
+        Assert.Contains("Erro na atualização do InfoUau, iniciando Rollback.", saidaTexto)
+    End Sub
+End Class
