@@ -17,4 +17,9 @@ Public Enum EnumErrosUAU
     '10.4.0.132 - GP - 61736 - Melhorar a exibição das mensagens de erro de Tributação b)
     ErroLogUsoSistema = 13
     ErroLogSql = 14
+
+    'Aviso: a mensagem informa, sem erro (eventos encadeados dos boletos)
+    INFO = 15
+    'Falha ao atualizar o mapa de lucro imobiliário
+    ErroAtualizarMapaLucroImobiliario = 16
 End Enum

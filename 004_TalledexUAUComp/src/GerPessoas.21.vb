@@ -85,7 +85,7 @@ Partial Public Class GerPessoas
         End Sub
 
         Public Sub New(ByVal tipo As Enumeradores.TipoDoCampo, ByVal tamanho As Integer, _
-                     ByVal permiteNull As Boolean, ByVal permiteVazio As Boolean, ByVal conteudoPermitido As String)
+                     Optional ByVal permiteNull As Boolean = True, Optional ByVal permiteVazio As Boolean = True, Optional ByVal conteudoPermitido As String = "")
 
             Me.Tipo = tipo
             Me.Tamanho = tamanho

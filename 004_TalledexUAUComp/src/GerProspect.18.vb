@@ -16,11 +16,14 @@ Partial Public Class GerProspect
         DtCadastro = 3
         DtUltAcomp = 4   'SCTASK0022232
     End Enum
+    ' Repeat of EnumExcluirProspect in GerProspect.vb, which stays beside ExcluirProspect.
+#If False Then
     Public Enum EnumExcluirProspect
         Excluido = 0
         ErrorGrupoRelacionamento = 1
         ErrorPropostaVenda = 2
     End Enum
+#End If
 
     Public Enum EnumTipoProspect
         Fisica = 0
@@ -33,6 +36,8 @@ Partial Public Class GerProspect
         OutraPessoa = 2
     End Enum
 
+    ' Repeat of EnumTelefoneProspect in GerProspect.12.vb, which stays beside the function that returns it.
+#If False Then
     Public Enum EnumTelefoneProspect
         Nenhum = 0
         OutroProspect = 1
@@ -41,6 +46,7 @@ Partial Public Class GerProspect
         'Chamado 35196 - notas fiscais com telefone diferente dos cadastrados // 303401
         OutroTelefonePrincipalProspectAtual = 4
     End Enum
+#End If
 
     Public Enum EnumTipoTelefoneProspect
         Residencial = 0
@@ -73,6 +79,8 @@ Partial Public Class GerProspect
         Todos = 2
     End Enum
 
+    ' Repeat of EnumOpcaoConsTodosProsp in GerProspect.2.vb, which stays.
+#If False Then
     Public Enum EnumOpcaoConsTodosProsp
         Todos = 0
         Restrito = 1
@@ -80,6 +88,7 @@ Partial Public Class GerProspect
         RespNaoResp = 3
         RespNaoRespProsp = 4
     End Enum
+#End If
     '[fim 45268]
 
     'Chamado 50509
@@ -93,11 +102,14 @@ Partial Public Class GerProspect
         Comercial = 2
     End Enum
 
+    ' Repeat of GerarHistPara in GerProspect.11.vb, which stays beside DefinirResponsavel.
+#If False Then
     Public Enum GerarHistPara
         Prospect = 0 ' preenchido pelo cliente
         Conjuge = 1
         Todos = 2
     End Enum
+#End If
     Public Sub GravarDadosProspectInteresse(ProsptInteresseInfo As ProspectInteresseInfo, oProspInteresseProd As ProspectInteresseProduto, oProspInterBairro As ProspectInteresseBairro)
         Dim oInfoProdProspectInter As New ProspectInteresseProdutoInfo
         Dim oProspInteresse As New ProspectInteresse

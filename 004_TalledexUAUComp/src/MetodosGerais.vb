@@ -1338,7 +1338,7 @@ Public Class MetodosGerais
     ''' <param name="data">Data a ser convertida</param>
     ''' <param name="dataComHora">Informe TRUE para retornar o valor da hora concatenado na data</param>
     ''' <returns>String</returns>
-    Public Shared Function FormatarDataBD(ByVal data As DateTime, ByVal dataComHora As Boolean) As String
+    Public Shared Function FormatarDataBD(ByVal data As DateTime, Optional ByVal dataComHora As Boolean = False) As String
         Try
             'Caso a data não esteja informada
             If data = Nothing Then

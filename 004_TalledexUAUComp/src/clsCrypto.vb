@@ -117,7 +117,7 @@ Public Class clsCrypto
         Return DesCriptografaDES(Valor, keyUsrUAU, IVPORTALUAU)
     End Function
 
-    Private Shared Function DesCriptografaPortalUAU(ByVal Valor As String) As String
+    Friend Shared Function DesCriptografaPortalUAU(ByVal Valor As String) As String
         Return DesCriptografaDES(Valor, keyPORTALUAU, IVPORTALUAU)
     End Function
 

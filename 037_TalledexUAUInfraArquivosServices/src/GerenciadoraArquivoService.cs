@@ -23,7 +23,7 @@ namespace Talledex.UAU.Infra.Arquivos.Services
 
             Dradevio.Utils.Arquivo novoArquivo = new Dradevio.Utils.Arquivo()
             {
-                Bytes = arquivo.bytes,
+                bytes = arquivo.bytes,
                 Diretorio = arquivo.Diretorio,
                 Nome = arquivo.Nome,
                 Tamanho = arquivo.Tamanho,
@@ -92,7 +92,7 @@ namespace Talledex.UAU.Infra.Arquivos.Services
             {
                 Url = caminho
             };
-            List<IArquivo> listArqUtils = armazenamentoSistemaArquivo.ListarArquivo(arquivo,opcao);
+            List<Dradevio.Utils.IArquivo> listArqUtils = armazenamentoSistemaArquivo.ListarArquivo(arquivo,(ArmazenamentoSistemaArquivo.Opcoes)opcao);
             if (listArqUtils.Count > 0)
             {
                 // Items are converted in parallel, so the output order does not follow

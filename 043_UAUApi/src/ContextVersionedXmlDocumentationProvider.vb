@@ -49,7 +49,7 @@ Public Class ContextVersionedXmlDocumentationProvider
     End Function
 
     Private Shared Function Texto(no As XPathNavigator) As String
-        If no Is Nothing Then Return no.Value.Trim()
+        If no IsNot Nothing Then Return no.Value.Trim()
         Return Nothing
     End Function
 

@@ -1060,6 +1060,15 @@ CREATE TABLE [AmbienteTrabalho] (
     [ObraTerc_AmbTr] VARCHAR(5),
     PRIMARY KEY ([Codigo_AmbTr], [CodObr_AmbTr], [EmpObr_AmbTr])
 );
+CREATE TABLE [AnexoChaveVinculo] (
+    [Constante_acv] VARCHAR(MAX),
+    [Tabela_acv] VARCHAR(MAX),
+    [CampoAnexo_acv] VARCHAR(MAX),
+    [CampoEmpresa_acv] VARCHAR(MAX),
+    [Chave_acv] VARCHAR(MAX),
+    [DataAlt_acv] DATETIME,
+    PRIMARY KEY ([Constante_acv])
+);
 CREATE TABLE [AnexoOld] (
     [Arq_anexoold] IMAGE,
     [Name_anexoold] VARCHAR(512),
@@ -2967,6 +2976,19 @@ CREATE TABLE [Comissao] (
     [BloquearBonificacao_com] TINYINT,
     PRIMARY KEY ([Num_com])
 );
+CREATE TABLE [ComissaoDistribuicao] (
+    [CodHrq_cob] INT,
+    [CodCargo_cob] VARCHAR(MAX),
+    [NumCom_cob] INT,
+    [CodPrimeiroIntegrante_cob] INT,
+    [Tipo_cob] TINYINT,
+    [GerarProcesso_cob] TINYINT,
+    [PgtoDireto_cob] TINYINT,
+    [GerarComissao_cob] BIT,
+    [RegraLiberacao_cob] TINYINT,
+    [Valor_cob] FLOAT,
+    PRIMARY KEY ([CodHrq_cob], [CodCargo_cob], [NumCom_cob])
+);
 CREATE TABLE [ComissaoFormasCalculo] (
     [Num_cfc] INT IDENTITY(1,1),
     [Tipo_cfc] SMALLINT,
@@ -4593,6 +4615,26 @@ CREATE TABLE [DiarioObra] (
     [Num_dob] INT IDENTITY(1,1),
     PRIMARY KEY ([Num_dob])
 );
+CREATE TABLE [DicobWeb] (
+    [Num_dcw] INT,
+    [Empresa_dcw] SMALLINT,
+    [Obra_dcw] VARCHAR(MAX),
+    [NumVen_dcw] INT,
+    [TipoParc_dcw] VARCHAR(MAX),
+    [NumParc_dcw] INT,
+    [NumParcGer_dcw] INT,
+    [ValParc_dcw] FLOAT,
+    [DataEnvio_dcw] DATETIME,
+    [UsrEnvio_dcw] VARCHAR(MAX),
+    [DataBaixaOcor_dcw] DATETIME,
+    [UsrBaixa_dcw] VARCHAR(MAX),
+    [MotivoBaixaOcor_dcw] TINYINT,
+    [DataCalculo_dcw] DATETIME,
+    [ValorComissao_dcw] FLOAT,
+    [NumRemessa_dcw] INT,
+    [TipoValorEnviado_dcw] TINYINT,
+    PRIMARY KEY ([Num_dcw])
+);
 CREATE TABLE [DiferencaICMSCotacao] (
     [Empresa_dic] SMALLINT,
     [NumCot_dic] INT,
@@ -5813,6 +5855,14 @@ CREATE TABLE [FechaFiscalBancoConta] (
     [NumBanco_ffbc] SMALLINT,
     [Conta_ffbc] VARCHAR(20),
     PRIMARY KEY ([ContabilSocietario_ffbc], [Conta_ffbc], [Data_ffbc], [Empresa_ffbc], [NumBanco_ffbc], [TipoFef_ffbc])
+);
+CREATE TABLE [FecharEmpRhFolhaObra] (
+    [Empresa_FechObraRh] SMALLINT,
+    [Obra_FechObraRh] VARCHAR(MAX),
+    [DataFolha_FechObraRh] DATETIME,
+    [UsrCad_FechObraRh] VARCHAR(MAX),
+    [DataCad_FechObraRh] DATETIME,
+    PRIMARY KEY ([Empresa_FechObraRh], [Obra_FechObraRh], [DataFolha_FechObraRh])
 );
 CREATE TABLE [FichaFunc] (
     [NumCapRH_FFunc] INT,
@@ -7246,6 +7296,15 @@ CREATE TABLE [ItensContratoVinculo] (
     [DataCad_icv] DATETIME,
     PRIMARY KEY ([Num_icv])
 );
+CREATE TABLE [ItensContratoVinculoAcomp] (
+    [NumIcv_icva] INT,
+    [Empresa_icva] SMALLINT,
+    [Contrato_icva] INT,
+    [CodAec_icva] INT,
+    [QtdeAplic_icva] FLOAT,
+    [CodMatAec_icva] INT,
+    PRIMARY KEY ([NumIcv_icva], [Empresa_icva], [Contrato_icva], [CodAec_icva])
+);
 CREATE TABLE [ItensControleFisicoOrcamento] (
     [Num_icfo] INT IDENTITY(1,1),
     [NumIabc_icfo] INT,
@@ -8377,6 +8436,13 @@ CREATE TABLE [LoteManifestoEletronico] (
     [DataRecepcao_loevtr] DATETIME,
     PRIMARY KEY ([NumLote_loevtr])
 );
+CREATE TABLE [LotesProducao] (
+    [Num_lotprod] INT,
+    [Descr_lotprod] VARCHAR(MAX),
+    [DataCad_lotprod] DATETIME,
+    [UsrCad_lotprod] VARCHAR(MAX),
+    PRIMARY KEY ([Num_lotprod])
+);
 CREATE TABLE [Mail] (
     [To_mail] VARCHAR(8),
     [From_mail] VARCHAR(8),
@@ -8673,6 +8739,13 @@ CREATE TABLE [MensBoletoDetalhe] (
     [Mensagem_mbd] VARCHAR(800),
     [CampoValor_mbd] VARCHAR(30),
     PRIMARY KEY ([Banco_mbd], [Empresa_mbd], [NumMensMbl_mbd], [Num_mbd], [TipoMbl_mbd])
+);
+CREATE TABLE [MensagemPadraoBoletoOff] (
+    [EmpresaMbl_mpbo] SMALLINT,
+    [BancoMbl_mpbo] SMALLINT,
+    [TipoMbl_mpbo] TINYINT,
+    [NumMensMbl_mpbo] TINYINT,
+    PRIMARY KEY ([EmpresaMbl_mpbo], [BancoMbl_mpbo], [TipoMbl_mpbo], [NumMensMbl_mpbo])
 );
 CREATE TABLE [ModVenCap] (
     [NumMven_mvc] INT,
@@ -9077,6 +9150,28 @@ CREATE TABLE [NotasFiscaisEntXML] (
     [OptanteSimplesNacional_nfe] TINYINT,
     PRIMARY KEY ([Identificador_nfe])
 );
+CREATE TABLE [NotasFiscaisOutrasInf] (
+    [Empresa_nfoi] SMALLINT,
+    [NumNf_nfoi] INT,
+    [Num_nfoi] INT,
+    [Descr_nfoi] VARCHAR(MAX),
+    PRIMARY KEY ([Empresa_nfoi], [NumNf_nfoi], [Num_nfoi])
+);
+CREATE TABLE [NotasFiscaisTransporte] (
+    [EmpresaNf_nft] SMALLINT,
+    [CodPes_nft] INT,
+    [Frete_nft] SMALLINT,
+    [Placa_nft] VARCHAR(MAX),
+    [UfPlaca_nft] VARCHAR(MAX),
+    [Qtde_nft] FLOAT,
+    [Especie_nft] VARCHAR(MAX),
+    [Marca_nft] VARCHAR(MAX),
+    [Numero_nft] VARCHAR(MAX),
+    [PesoBruto_nft] FLOAT,
+    [PesoLiquido_nft] FLOAT,
+    [NumNf_nft] INT,
+    PRIMARY KEY ([EmpresaNf_nft], [NumNf_nft])
+);
 CREATE TABLE [Notfisc_Proc] (
     [Empresa_proc] SMALLINT,
     [Num_Proc] INT,
@@ -9257,6 +9352,27 @@ CREATE TABLE [ObraRH] (
     [EmpProprietario_Orh] INT,
     [IndSubstPatrObra_Orh] TINYINT,
     PRIMARY KEY ([Empresa_Orh], [Obra_Orh])
+);
+CREATE TABLE [ObraReserva] (
+    [Empresa_obrv] SMALLINT,
+    [Obra_obrv] VARCHAR(MAX),
+    [PeriodoReserva_obrv] INT,
+    [FilaDeReserva_obrv] BIT,
+    [NumReservaConsec_obrv] TINYINT,
+    [TempoNovaReserva_obrv] SMALLINT,
+    [PorcMaxDescProposta_obrv] FLOAT,
+    [PorcOportunidade_obrv] FLOAT,
+    [PorcEntrega_obrv] FLOAT,
+    [PorcMaxDifVPL_obrv] FLOAT,
+    [MultiReserva_obrv] TINYINT,
+    [NumMaxReservaAtiva_obrv] TINYINT,
+    [CAPEntradaReceb_obrv] VARCHAR(MAX),
+    [CodCategFinanEntReceb_obrv] VARCHAR(MAX),
+    [CodHistPadraoEntReceb_obrv] VARCHAR(MAX),
+    [CAPSaidaReceb_obrv] VARCHAR(MAX),
+    [CodCategFinanSaiReceb_obrv] VARCHAR(MAX),
+    [CodHistPadraoSaiReceb_obrv] VARCHAR(MAX),
+    PRIMARY KEY ([Empresa_obrv], [Obra_obrv])
 );
 CREATE TABLE [ObraResponsavel] (
     [Empresa_oresp] SMALLINT,
@@ -9759,6 +9875,16 @@ CREATE TABLE [ParcelasCriadasNaRenegociacao] (
     [NumParcOrigem_pcr] INT,
     [NumParcGerOrigem_pcr] INT,
     PRIMARY KEY ([Num_pcr])
+);
+CREATE TABLE [ParcelasMeioRecebimento] (
+    [Num_Pmr] BIGINT,
+    [NumMdr_Pmr] INT,
+    [TipoPar_Pmr] VARCHAR(MAX),
+    [Empresa_Pmr] SMALLINT,
+    [Obra_Pmr] VARCHAR(MAX),
+    [UsrCad_Pmr] VARCHAR(MAX),
+    [DataCad_Pmr] DATETIME,
+    PRIMARY KEY ([Num_Pmr])
 );
 CREATE TABLE [PassoWorkFlowSeq] (
     [NumPasso_pwfs] SMALLINT,
@@ -10381,6 +10507,29 @@ CREATE TABLE [PlanInsumoPadrao] (
     [Unid_pi] VARCHAR(5),
     PRIMARY KEY ([CodIns_pi], [NumPlt_pi], [NumPpl_pi])
 );
+CREATE TABLE [PlanProd] (
+    [Empresa_ppl] SMALLINT,
+    [Obra_ppl] VARCHAR(MAX),
+    [Prod_ppl] INT,
+    [Contrato_ppl] INT,
+    [Item_ppl] VARCHAR(MAX),
+    [Dini_ppl] DATETIME,
+    [Dfim_ppl] DATETIME,
+    [Descricao_ppl] VARCHAR(MAX),
+    [Unid_ppl] VARCHAR(MAX),
+    [Qtde_ppl] FLOAT,
+    [QtdeVen_ppl] FLOAT,
+    [Controle_ppl] TINYINT,
+    [Tipo_ppl] VARCHAR(MAX),
+    [CodPes_ppl] INT,
+    [Anexos_ppl] TINYINT,
+    [PorcentComissao_ppl] FLOAT,
+    [CatProd_ppl] VARCHAR(MAX),
+    [ProdutoRateioPadrao_ppl] BIT,
+    [AtInat_ppl] TINYINT,
+    [NumPadrao_ppl] INT,
+    PRIMARY KEY ([Empresa_ppl], [Obra_ppl], [Prod_ppl])
+);
 CREATE TABLE [PlanProdPadrao] (
     [Num_ppl] INT IDENTITY(1,1),
     [Prod_ppl] INT,
@@ -10458,6 +10607,29 @@ CREATE TABLE [PlanTotal] (
     [AtInat_plt] TINYINT,
     [TransfEntreInsumos_plt] TINYINT,
     PRIMARY KEY ([Contrato_plt], [Empresa_plt], [Item_plt], [Obra_plt], [Prod_plt], [Serv_plt])
+);
+CREATE TABLE [PlanTotalPadrao] (
+    [Num_plt] INT,
+    [NumPpl_plt] INT,
+    [Item_plt] VARCHAR(MAX),
+    [Serv_plt] VARCHAR(MAX),
+    [Id_plt] INT,
+    [Descr_plt] VARCHAR(MAX),
+    [G1g2_plt] TINYINT,
+    [DataIni_plt] DATETIME,
+    [DataFim_plt] DATETIME,
+    [ProdEq_plt] FLOAT,
+    [Custo_plt] VARCHAR(MAX),
+    [Anexos_plt] TINYINT,
+    [Qtde_plt] FLOAT,
+    [Unid_plt] VARCHAR(MAX),
+    [RateioCRD_plt] BIT,
+    [ValidarCusto_plt] BIT,
+    [TipoControle_plt] TINYINT,
+    [Integrado_plt] BIT,
+    [CodExternoInteg_plt] VARCHAR(MAX),
+    [AtInat_plt] TINYINT,
+    PRIMARY KEY ([Num_plt])
 );
 CREATE TABLE [PlanVen] (
     [Empresa_plv] SMALLINT,
@@ -10738,6 +10910,14 @@ CREATE TABLE [PredPlanServ] (
     [Latencia_pps] SMALLINT,
     PRIMARY KEY ([Empresa_pps], [IdPred_pps], [Id_pps], [Obra_pps])
 );
+CREATE TABLE [PredPlanServOrca] (
+    [Num_opps] INT,
+    [NumPla_opps] INT,
+    [NumPlaPred_opps] INT,
+    [Tipo_opps] TINYINT,
+    [Latencia_opps] SMALLINT,
+    PRIMARY KEY ([Num_opps])
+);
 CREATE TABLE [PredPlanServOrcaGe] (
     [Num_opps] INT IDENTITY(1,1),
     [NumPla_opps] INT,
@@ -10940,6 +11120,11 @@ CREATE TABLE [PropostaComissao] (
     [DataDesconto_pcs] DATETIME,
     [ValAcrescimo_pcs] NUMERIC(18,6),
     PRIMARY KEY ([NumProp_pcs], [Num_pcs])
+);
+CREATE TABLE [PropostaCustasRetencao] (
+    [NumPropPven_pcr] INT,
+    [ValMaximo_pcr] FLOAT,
+    PRIMARY KEY ([NumPropPven_pcr])
 );
 CREATE TABLE [PropostaCustasRetencaoParcela] (
     [NumPropPcr_pcrp] INT,
@@ -11179,6 +11364,18 @@ CREATE TABLE [Prospect] (
     [NumLca_ppt] SMALLINT,
     [BloqueioLgpd_ppt] INT,
     PRIMARY KEY ([Num_ppt])
+);
+CREATE TABLE [ProspectAcomp] (
+    [NumProsp_ppa] INT,
+    [NumGrlc_ppa] INT,
+    [NumPgr_ppa] INT,
+    [NumRlc_ppa] INT,
+    [Num_ppa] INT,
+    [Obs_ppa] VARCHAR(MAX),
+    [UsrCad_ppa] VARCHAR(MAX),
+    [DataCad_ppa] DATETIME,
+    [DataAcomp_ppa] DATETIME,
+    PRIMARY KEY ([NumProsp_ppa], [Num_ppa])
 );
 CREATE TABLE [ProspectAgrupRelacionamento] (
     [NumProsp_par] INT,
@@ -12890,10 +13087,30 @@ CREATE TABLE [TabICMSInterestadual] (
     [UsrCad_ticms] VARCHAR(8),
     PRIMARY KEY ([CodNacao_ticms], [UFDestino_ticms], [UFOrigem_ticms])
 );
+CREATE TABLE [TabIRRF] (
+    [Aliquota_IR] FLOAT,
+    [ValorLimite_IR] FLOAT,
+    [ValorDeducao_IR] FLOAT,
+    [ValorInferior_IR] FLOAT,
+    [UsrAlt_IR] VARCHAR(MAX),
+    [DataAlt_IR] DATETIME,
+    [Ultima_IR] BIT,
+    [DataInicioVig_IR] DATETIME,
+    [Tipo_IR] TINYINT,
+    PRIMARY KEY ([DataInicioVig_IR], [Tipo_IR], [Aliquota_IR])
+);
 CREATE TABLE [TabIRRFDependente] (
     [DataInicioVig_IRDep] DATETIME,
     [ValorDesc_IRDep] NUMERIC(18,6),
     PRIMARY KEY ([DataInicioVig_IRDep])
+);
+CREATE TABLE [TabIRRFDesconto] (
+    [DataInicioVig_IRDesc] DATETIME,
+    [ValorDedDependente_IRDesc] FLOAT,
+    [PercDescSimplificado_IRDesc] FLOAT,
+    [UsrAlt_IRDesc] VARCHAR(MAX),
+    [DataAlt_IRDesc] DATETIME,
+    PRIMARY KEY ([DataInicioVig_IRDesc])
 );
 CREATE TABLE [TabIRRFReducao] (
     [DataInicioVig_IRRed] DATETIME,
@@ -13081,6 +13298,16 @@ CREATE TABLE [TipoCombustivel] (
     [UsrAlt_TComb] VARCHAR(8),
     [AtInat_TComb] BIT,
     PRIMARY KEY ([Codigo_TComb])
+);
+CREATE TABLE [TipoContaTributo] (
+    [Tipo_tct] TINYINT,
+    [Descr_tct] VARCHAR(MAX),
+    [PodeParcelar_tct] BIT,
+    [AtInat_tct] TINYINT,
+    [DataCad_tct] DATETIME,
+    [UsrCad_tct] VARCHAR(MAX),
+    [IPTU_tct] BIT,
+    PRIMARY KEY ([Tipo_tct])
 );
 CREATE TABLE [TipoContrato] (
     [Cod_TipCon] VARCHAR(5),
@@ -13303,6 +13530,15 @@ CREATE TABLE [TributoVincProc] (
     [EnviarMIT_tvp] BIT,
     PRIMARY KEY ([Empresa_tvp], [NumParcProc_tvp], [NumProc_tvp], [NumTri_tvp], [ObraProc_tvp], [TipoTri_tvp])
 );
+CREATE TABLE [TributoVincProcIntegracao] (
+    [Empresa_tvp] SMALLINT,
+    [NumTri_tvp] INT,
+    [TipoTri_tvp] TINYINT,
+    [ObraProc_tvp] VARCHAR(MAX),
+    [NumProc_tvp] INT,
+    [NumParcProc_tvp] SMALLINT,
+    PRIMARY KEY ([Empresa_tvp], [NumTri_tvp], [TipoTri_tvp], [ObraProc_tvp], [NumProc_tvp], [NumParcProc_tvp])
+);
 CREATE TABLE [UnidInsumoGeral] (
     [CodIns_UnIns] VARCHAR(10),
     [CodUn_UnIns] VARCHAR(5),
@@ -13333,6 +13569,27 @@ CREATE TABLE [UnidadeDepositario] (
     [TipoRepasse_und] TINYINT,
     [PagarImpostoRetidoAdmAluguel_und] BIT,
     PRIMARY KEY ([CodPesUnp_Und], [CodPes_und], [Empresa_und], [NumPer_und], [Prod_und])
+);
+CREATE TABLE [UnidadeEmpreend] (
+    [CodTipoUnid_UnE] VARCHAR(MAX),
+    [NumBloco_UnE] INT,
+    [QtdeUn_UnE] INT,
+    [Area_UnE] FLOAT,
+    [ValorCusto_UnE] FLOAT,
+    [ValorVenda_UnE] FLOAT,
+    [Anexos_UnE] TINYINT,
+    [NumMven_UnE] INT,
+    [UsrCad_UnE] VARCHAR(MAX),
+    [DataCad_UnE] DATETIME,
+    [UsrAlt_UnE] VARCHAR(MAX),
+    [DataAlt_UnE] DATETIME,
+    [QtdePerm_UnE] INT,
+    [Tipo_UnE] TINYINT,
+    [NumCatSetR_UnE] INT,
+    [NumCatSetD_UnE] INT,
+    [NumMesesAluguel_UnE] TINYINT,
+    [RotatividadeEst_UnE] TINYINT,
+    PRIMARY KEY ([CodTipoUnid_UnE], [NumBloco_UnE])
 );
 CREATE TABLE [UnidadeEspelho] (
     [Empresa_une] SMALLINT,
@@ -13487,6 +13744,19 @@ CREATE TABLE [Usuarios] (
     [DataloginUau_usr] DATETIME,
     [UsuarioAD_usr] VARCHAR(100),
     PRIMARY KEY ([Login_usr])
+);
+CREATE TABLE [Vacinas] (
+    [NumTVac_Vac] SMALLINT,
+    [Posto_Vac] VARCHAR(MAX),
+    [DataVacina_Vac] DATETIME,
+    [PostoReforco_Vac] VARCHAR(MAX),
+    [DataReforco_Vac] DATETIME,
+    [UsrCad_Vac] VARCHAR(MAX),
+    [DataCad_Vac] DATETIME,
+    [Anexos_Vac] TINYINT,
+    [Num_Vac] INT,
+    [CodPes_Vac] INT,
+    PRIMARY KEY ([Num_Vac], [CodPes_Vac])
 );
 CREATE TABLE [ValIdx] (
     [Idx_vi] VARCHAR(5),

@@ -904,7 +904,7 @@ End Sub
 	''' the search in the loaded rows.
 	''' </summary>
 	Public Sub Delete(objPerguntasInfo As PerguntasInfo)
-	Dim objXAPerguntasInfo As iPerguntas = New Talledex.UAU.Repositorio.Perguntas()
+	Dim objXAPerguntasInfo As Perguntas = New Talledex.UAU.Repositorio.Perguntas()
 '--------------------------------------------------------
 'Apaga um registro na tabela Perguntas
 'Parâmetros: Me, Num_Perg

@@ -1,7 +1,9 @@
 ' The registration component's interface that GerRegistro implements (its members, as GerRegistro declares them).
+' VerificarTipoBancoTeste comes from UAU.Seguranca's IGerRegistro, through which the injector finds GerRegistro.
 Namespace Seguranca.Interfaces.Gerenciadoras
 
     Public Interface IGerRegistro
+        Inherits Global.Talledex.UAU.Seguranca.Interfaces.Gerenciadoras.IGerRegistro
         Function ValidaConfiguracaoUsrSite(ByVal usrLogin As String, ByVal strItem As String , ByVal strConfiguracao As String, Optional ByVal strValorDefault As String = "-1") As Talledex.UAU.Comp.ResultadoExecucao
         Function VerificarEmpresaRegistrada(ByVal NomeBancoDados As String) As GerRegistro.enumStatusRegistro
         Function Registrar(ByVal ChaveRegistroCompleta As String) As Boolean
@@ -16,7 +18,6 @@ Namespace Seguranca.Interfaces.Gerenciadoras
         Function RenovarRegistroTesteAutomaticamente(NomeBD As String) As Talledex.UAU.Comp.SuporteNetSITE_ChaveRegistro._ChavesRegInfo
         Function RenovarRegistroBDAutomaticamente(NomeBD As String) As ResultadoRegistro
         Function ConsultarDiasRestanteRenovacao() As Integer
-        Function VerificarTipoBancoTeste() As Boolean
         Function VerificarAcessoWsRegistroUau() As Boolean
         Function ValidarChaveRegistroDigitada(ByVal ChaveDigitada As String) As Boolean
     End Interface

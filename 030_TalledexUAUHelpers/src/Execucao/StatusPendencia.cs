@@ -20,6 +20,7 @@ namespace Talledex.UAU.Helpers.Execucao
         Erro = 8,
         Error = Erro,
         ErroInformacao = 9,
-        ErroDeSistema = 10
+        ErroDeSistema = 10,
+        EmAceite = 11
     }
 }

@@ -10,6 +10,9 @@ namespace Talledex.UAU.Helpers.Sistema
         ErroLogInconsistencia = unchecked((int)0x80040002),
         RegistroUAU = unchecked((int)0x80040003),
         ErroLogUsoSistema = unchecked((int)0x80040004),
-        ErroLogSql = unchecked((int)0x80040005)
+        ErroLogSql = unchecked((int)0x80040005),
+
+        // A Windows failure reported to the user as a validation (network account to correct).
+        Os_0 = ValidacaoUAU
     }
 }

@@ -32,7 +32,10 @@ namespace Talledex.UAU.Helpers.Sistema
         Excluir = Exclusao,
         Deletar = Exclusao,
         ExclusaoIntegracao = Exclusao,
+        ExclusaoAnexo = Exclusao,
+        ExcluirParcelaCusta = Exclusao,
         PermiteAutorizar = Autorizacao_Aprovacao,
+        AcessarMenuAprovarManutencaoContrato = Autorizacao_Aprovacao,
         VisualizarSenhaIntegracao = 128
     }
 

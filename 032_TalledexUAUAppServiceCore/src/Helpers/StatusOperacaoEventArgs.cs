@@ -64,7 +64,7 @@ namespace Talledex.UAU.AppService.Core.Helpers
   }
 
   /// <summary>
-  /// Members take the values 0 to 3 in declaration order. Reordering changes any stored or compared
+  /// Members take the values 0 to 6 in declaration order. Reordering changes any stored or compared
   /// numbers.
   /// </summary>
   public enum StatusOperacaoAction
@@ -73,5 +73,8 @@ namespace Talledex.UAU.AppService.Core.Helpers
     Andamento,
     Finalizado,
     Pendencia,
+    UpdateProgress,
+    ShowResult,
+    Finalizar,
   }
 }

@@ -418,6 +418,17 @@ Namespace UAU.DAL
             WriteInfo(info, GetDeleteCommand(), UAUDataAdapter.TypeCommand.deleteCmd)
         End Sub
 
+        ''' <summary>Deletes the current row of DefaultView from the table, and from DefaultView.</summary>
+        Protected Overridable Sub Delete()
+            Dim cmd As UAUADODB.Command = GetDeleteCommand()
+            For Each p As UAUADODB.Parameter In cmd.Parameters
+                p.Value = CurrentValue(p.Name.Replace("@", ""))
+            Next
+            ExecuteCommand(cmd)
+            _view.Delete(UAUADODB.AffectEnum.adAffectCurrent)
+            _view.UpdateBatch(UAUADODB.AffectEnum.adAffectCurrent)
+        End Sub
+
         ''' <summary>
         ''' "[k1] = @k1 AND [k2] = @k2" for the key columns; the statements that use it declare
         ''' those variables first.
@@ -651,6 +662,13 @@ Namespace UAU.DAL
             If mark IsNot Nothing Then _view.Bookmark = mark
             table.AcceptChanges()
             Return table
+        End Function
+
+        ''' <summary>A DataSet whose one table is GetDataTable().</summary>
+        Public Function GetDataSet() As DataSet
+            Dim ds As New DataSet()
+            ds.Tables.Add(GetDataTable())
+            Return ds
         End Function
 
         Private Shared Function ClrType(ByVal type As UAUADODB.DataTypeEnum) As Type

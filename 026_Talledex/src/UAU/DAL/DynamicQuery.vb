@@ -75,6 +75,14 @@ Namespace UAU.DAL
             AddWhereParemeter(_entity.QuerySource, wItem)
         End Sub
 
+        ''' <summary>Adds "column operand value" on the entity's table, joined to the conditions before it by conj.</summary>
+        Public Sub AddWhereParemeter(ByVal conj As WhereParameter.Conj, ByVal column As String, ByVal type As SqlDbType, ByVal operand As WhereParameter.Operand, ByVal value As Object)
+            Dim wItem As New WhereParameter(column, UAUADODBUtil.CriaADODBAParameter("@" & column, type, 0), operand)
+            wItem.Conjuction = conj
+            wItem.Value = value
+            AddWhereParemeter(wItem)
+        End Sub
+
         Public Sub AddConjunction(ByVal conjuction As WhereParameter.Conj)
             _whereItems.Add(conjuction)
         End Sub

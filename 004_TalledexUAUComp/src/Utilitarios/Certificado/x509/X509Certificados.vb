@@ -133,7 +133,7 @@ Namespace Utilitarios.Certificado.x509
                     mycert.CNPJ = splitString(1)
                     Return mycert
                 Else
-                    Dim extensionLoader As New Talledex.UAU.Comp.Utilitarios.Web.XML.ExtensionLoader()
+                    Dim extensionLoader As New Talledex.UAU.Comp.Utilitarios.Certificado.x509.ExtensionLoader()
                     Dim cert As CertInfo = extensionLoader.LoadExtensions(Certificado)
                     If Not cert Is Nothing Then : Return cert : End If
                 End If

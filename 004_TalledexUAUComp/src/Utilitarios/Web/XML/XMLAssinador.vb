@@ -338,9 +338,9 @@ Namespace Utilitarios.Web.XML
 
                     ' The element's markup, taken as its InnerXml string, is hashed and then
                     ' replaced by the result. Hex and Base64 contain no '<' or '&', so the element
-                    ' ends up holding a single text node. Any Formato other than AssinaturaPorHash
+                    ' ends up holding a single text node. Any Formato other than SHA1
                     ' produces an RSA signature of the SHA-1 hash instead of the bare hash.
-                    If Formato = PadroesAssinaturasNFse.AssinaturaPorHash Then
+                    If Formato = PadroesAssinaturasNFse.SHA1 Then
 
                         ' Recupera os dados da Hash
                         tbInfElement.InnerXml = Ass.GerarAssinaturaHash(tbInfElement.InnerXml)

@@ -323,7 +323,7 @@ namespace Talledex.UAU.Cobranca.Services.Dominios.Bancario.Bancos.BTG
             {
                 IGestaoAnexosService service = uow.NewService<IGestaoAnexosService>();
 
-                service.ExecutarConsultaPersonalizadaSQL(Conta, ref consulta, ref erroSQL);
+                service.ExecutarConsultaPersonalizadaSQL(Conta, out consulta, out erroSQL);
 
                 if (consulta != null && consulta.Rows.Count > 0)
                 {

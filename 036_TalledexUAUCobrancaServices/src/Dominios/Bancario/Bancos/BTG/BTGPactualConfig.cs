@@ -237,7 +237,7 @@ namespace Talledex.UAU.Cobranca.Services.Dominios.Bancario.Bancos.BTG
 				var consentimentoService = uow.NewService<Dal.Contracts.Services.IBancosConsentimentoService>();
 
 				uow.Begin();
-				consentimentoService.GravarIntegracaoConfig(resultado.NumInt_intc, resultado);
+				consentimentoService.GravarIntegracaoConfig(resultado.NumInt_intc, new[] { resultado });
 				uow.Commit();
 			}
 		}
