@@ -284,11 +284,28 @@ Namespace UAU.DAL
         ''' Runs sql; the recordset returned holds the rows of its first SELECT, if any.
         ''' commandTimeout in seconds, 0 for the connection's.
         ''' </summary>
-        Public Function ExecuteSql(ByVal sql As String, Optional ByVal parameters As ListDictionary = Nothing, Optional ByVal commandType As UAUADODB.CommandTypeEnum = UAUADODB.CommandTypeEnum.adCmdText, Optional ByVal commandTimeout As Integer = 0) As UAUADODB.Recordset
-            Dim cmd As UAUADODB.Command = BuildCommand(sql, parameters, commandType)
+        ''' <summary>Runs sql in the thread's transaction; recordsAffected gets the rows it changed.</summary>
+        Public Function ExecuteSql(ByVal sql As String, Optional ByRef parameters As ListDictionary = Nothing, Optional ByVal commandType As UAUADODB.CommandTypeEnum = UAUADODB.CommandTypeEnum.adCmdText, Optional ByRef recordsAffected As Integer = 0) As UAUADODB.Recordset
+            Return Executar(BuildCommand(sql, parameters, commandType), recordsAffected)
+        End Function
+
+        ''' <summary>ExecuteSql with the parameters as a list of ADODB parameters.</summary>
+        Public Function ExecuteSqlParameter(ByVal sql As String, ByVal parameters As List(Of UAUADODB.Parameter), Optional ByVal commandType As UAUADODB.CommandTypeEnum = UAUADODB.CommandTypeEnum.adCmdText, Optional ByRef recordsAffected As Integer = 0) As UAUADODB.Recordset
+            Dim lista As New ListDictionary
+            If parameters IsNot Nothing Then
+                For Each p As UAUADODB.Parameter In parameters
+                    lista.Add(p, p.Value)
+                Next
+            End If
+            Return Executar(BuildCommand(sql, lista, commandType), recordsAffected)
+        End Function
+
+        Private Function Executar(ByVal cmd As UAUADODB.Command, ByRef recordsAffected As Integer) As UAUADODB.Recordset
             TransactionMgr.ThreadTransactionMgr().Enlist(cmd, Me)
-            cmd.CommandTimeout = If(commandTimeout > 0, commandTimeout, cmd.ActiveConnection.CommandTimeout)
-            Return cmd.Execute()
+            Dim afetados As Object = Nothing
+            Dim rs As UAUADODB.Recordset = cmd.Execute(afetados)
+            recordsAffected = If(afetados Is Nothing, 0, CInt(afetados))
+            Return rs
         End Function
 
         Public Sub FlushData()
