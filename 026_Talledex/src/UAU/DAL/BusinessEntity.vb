@@ -281,10 +281,9 @@ Namespace UAU.DAL
         End Function
 
         ''' <summary>
-        ''' Runs sql; the recordset returned holds the rows of its first SELECT, if any.
-        ''' commandTimeout in seconds, 0 for the connection's.
+        ''' Runs sql in the thread's transaction; the recordset returned holds the rows of its first
+        ''' SELECT, if any, and recordsAffected gets the rows it changed.
         ''' </summary>
-        ''' <summary>Runs sql in the thread's transaction; recordsAffected gets the rows it changed.</summary>
         Public Function ExecuteSql(ByVal sql As String, Optional ByRef parameters As ListDictionary = Nothing, Optional ByVal commandType As UAUADODB.CommandTypeEnum = UAUADODB.CommandTypeEnum.adCmdText, Optional ByRef recordsAffected As Integer = 0) As UAUADODB.Recordset
             Return Executar(BuildCommand(sql, parameters, commandType), recordsAffected)
         End Function
@@ -365,10 +364,7 @@ Namespace UAU.DAL
                     Else
                         cmd = GetUpdateCommand()
                     End If
-                    For Each p As UAUADODB.Parameter In cmd.Parameters
-                        p.Value = CurrentValue(p.Name.Replace("@", ""))
-                    Next
-                    ExecuteCommand(cmd)
+                    ExecuteCommand(ComValoresDaLinha(cmd))
                     If habilitaResync AndAlso (status And UAUADODB.RecordStatusEnum.adRecNew) <> 0 Then
                         Resync()
                     End If
@@ -383,6 +379,14 @@ Namespace UAU.DAL
                 _view.Filter = If(filter, "")
             End Try
         End Sub
+
+        ''' <summary>cmd with each parameter set to the column of the current row it names.</summary>
+        Private Function ComValoresDaLinha(ByVal cmd As UAUADODB.Command) As UAUADODB.Command
+            For Each p As UAUADODB.Parameter In cmd.Parameters
+                p.Value = CurrentValue(p.Name.Replace("@", ""))
+            Next
+            Return cmd
+        End Function
 
         ''' <summary>Value of a column of the current row; DBNull for a column the view lacks.</summary>
         Private Function CurrentValue(ByVal column As String) As Object
@@ -437,11 +441,7 @@ Namespace UAU.DAL
 
         ''' <summary>Deletes the current row of DefaultView from the table, and from DefaultView.</summary>
         Protected Overridable Sub Delete()
-            Dim cmd As UAUADODB.Command = GetDeleteCommand()
-            For Each p As UAUADODB.Parameter In cmd.Parameters
-                p.Value = CurrentValue(p.Name.Replace("@", ""))
-            Next
-            ExecuteCommand(cmd)
+            ExecuteCommand(ComValoresDaLinha(GetDeleteCommand()))
             _view.Delete(UAUADODB.AffectEnum.adAffectCurrent)
             _view.UpdateBatch(UAUADODB.AffectEnum.adAffectCurrent)
         End Sub
