@@ -44,9 +44,17 @@ Public Module Programas
         Return Path.Combine(Raiz, parte, "src", "bin", Configuracao)
     End Function
 
+    ''' <summary>A new folder under the temporary one, deleted when the tests end.</summary>
     Public Function PastaTemporaria() As String
         Dim pasta = Path.Combine(Path.GetTempPath(), "programas-" & Guid.NewGuid().ToString("N"))
         Directory.CreateDirectory(pasta)
+        AddHandler AppDomain.CurrentDomain.ProcessExit,
+            Sub()
+                Try
+                    Directory.Delete(pasta, True)
+                Catch ex As IOException
+                End Try
+            End Sub
         Return pasta
     End Function
 
