@@ -791,7 +791,7 @@ Public Class DtoDadosAprovacaoRequisicaoCompra
                         ' An item is disapproved when it has any approval row or is already
                         ' confirmed. Items with neither are skipped.
                         If (ConsultarAprovacaoitemRequisicao(empresa, obra, CInt(itensDaRequisicao.Fields("ItemPed_Temp").Value), CStr(itensDaRequisicao.Fields("Insumo_temp").Value), CInt(itensDaRequisicao.Fields("NumPedido_temp").Value)).RowCount <> 0 Or itensDaRequisicao.Fields("Confirmado_temp").Value = 1) Then
-                            resultado = ExcluirAprovacaoItemRequisicaoCompra(CType(itensDaRequisicao.Fields("Empresa_temp").Value, Short), CStr(itensDaRequisicao.Fields("Obra_temp").Value), CStr(itensDaRequisicao.Fields("Insumo_temp").Value), CInt(itensDaRequisicao.Fields("ItemPed_Temp").Value), CInt(itensDaRequisicao.Fields("NumPedido_temp").Value), numeroRequisicao, valorTotalRequisicao, Dbl(itensDaRequisicao.Fields("PercExtrapolado_temp").Value), Dbl(itensDaRequisicao.Fields("ValorExtrapolado_temp").Value), usuario, numJustificativaDesaprovarReq, obsJustificativaDesaprovarReq, Enumeradores.TipoRequisicaoCompra.Material)
+                            resultado = ExcluirAprovacaoItemRequisicaoCompra(CType(itensDaRequisicao.Fields("Empresa_temp").Value, Short), CStr(itensDaRequisicao.Fields("Obra_temp").Value), CStr(itensDaRequisicao.Fields("Insumo_temp").Value), CInt(itensDaRequisicao.Fields("ItemPed_Temp").Value), CInt(itensDaRequisicao.Fields("NumPedido_temp").Value), numeroRequisicao, valorTotalRequisicao, Dbl(itensDaRequisicao.Fields("PercExtrapolado_temp").Value), Dbl(itensDaRequisicao.Fields("ValorExtrapolado_temp").Value), usuario, numJustificativaDesaprovarReq, obsJustificativaDesaprovarReq, Aprovacao.Enumeradores.TipoRequisicaoCompra.Material)
                         End If
 
                         'Verifica se a mensagem veio preenchida, se sim, acumula as mensagens de erro
@@ -819,7 +819,7 @@ Public Class DtoDadosAprovacaoRequisicaoCompra
 
                         If (ConsultarAprovacaoitemServicoRequisicao(empresa, obra, CStr(itensDaRequisicao.Fields("Serv_ServTemp").Value), CInt(itensDaRequisicao.Fields("NumPedido_ServTemp").Value)).RowCount <> 0 Or itensDaRequisicao.Fields("Confirmado_ServTemp").Value = 1) Then
                             ' Service items carry no overrun values, so 0 is passed for both.
-                            resultado = ExcluirAprovacaoItemRequisicaoCompra(CType(itensDaRequisicao.Fields("Empresa_ServTemp").Value, Short), CStr(itensDaRequisicao.Fields("Obra_ServTemp").Value), CStr(itensDaRequisicao.Fields("Serv_ServTemp").Value), CInt(itensDaRequisicao.Fields("ItemPed_ServTemp").Value), CInt(itensDaRequisicao.Fields("NumPedido_ServTemp").Value), numeroRequisicao, valorTotalRequisicao, 0.0R, 0.0R, usuario, numJustificativaDesaprovarReq, obsJustificativaDesaprovarReq, Enumeradores.TipoRequisicaoCompra.Servicos)
+                            resultado = ExcluirAprovacaoItemRequisicaoCompra(CType(itensDaRequisicao.Fields("Empresa_ServTemp").Value, Short), CStr(itensDaRequisicao.Fields("Obra_ServTemp").Value), CStr(itensDaRequisicao.Fields("Serv_ServTemp").Value), CInt(itensDaRequisicao.Fields("ItemPed_ServTemp").Value), CInt(itensDaRequisicao.Fields("NumPedido_ServTemp").Value), numeroRequisicao, valorTotalRequisicao, 0.0R, 0.0R, usuario, numJustificativaDesaprovarReq, obsJustificativaDesaprovarReq, Aprovacao.Enumeradores.TipoRequisicaoCompra.Servicos)
                         End If
 
                         If (resultado.Sucesso = False And resultado.Mensagem <> "") Then
@@ -859,7 +859,7 @@ Public Class DtoDadosAprovacaoRequisicaoCompra
     ''' remaining count differs from the required one, the item's confirmation is cleared. Example:
     ''' 2 required and 3 recorded: all 3 are removed, 0 differs from 2, and Confirmado becomes 0.
     ''' </summary>
-    Private Function ExcluirAprovacaoItemRequisicaoCompra(empresa As Short, obra As String, codigoItemReq As String, itemPed As Integer, numPedido As Integer, numRequisicao As Integer, valor As Double, percentualExtrapolado As Double, valorExtrapolado As Double, usuario As String, numJustificativaDesaprovarReq As Integer, obsJustificativaDesaprovarReq As String, tipoRequisicao As Enumeradores.TipoRequisicaoCompra) As ResultadoExecucao
+    Private Function ExcluirAprovacaoItemRequisicaoCompra(empresa As Short, obra As String, codigoItemReq As String, itemPed As Integer, numPedido As Integer, numRequisicao As Integer, valor As Double, percentualExtrapolado As Double, valorExtrapolado As Double, usuario As String, numJustificativaDesaprovarReq As Integer, obsJustificativaDesaprovarReq As String, tipoRequisicao As Aprovacao.Enumeradores.TipoRequisicaoCompra) As ResultadoExecucao
         Dim resultado = New ResultadoExecucao()
         Dim geraPedidos = New GerItensPedidos()
         Dim item = New Repositorio.ItensCot_temp()
@@ -904,7 +904,7 @@ Public Class DtoDadosAprovacaoRequisicaoCompra
 
             'verifica se o usuário do processo está irregular - Inativo e Afastado
 
-            If (tipoRequisicao = Enumeradores.TipoRequisicaoCompra.Material) Then
+            If (tipoRequisicao = Aprovacao.Enumeradores.TipoRequisicaoCompra.Material) Then
 
                 ' With origin 0, this only tells whether the user holds the ALUSUARIOINATREQCOMPRA
                 ' exclusion permission. usuario is passed as both the logged and the recorded
@@ -950,7 +950,7 @@ Public Class DtoDadosAprovacaoRequisicaoCompra
             End If
 
             'exclui as aprovações
-            If (tipoRequisicao = Enumeradores.TipoRequisicaoCompra.Material) Then
+            If (tipoRequisicao = Aprovacao.Enumeradores.TipoRequisicaoCompra.Material) Then
                 ' An empty user deletes the approvals of every user; otherwise only usuario's rows
                 ' go.
                 cotGerais.ExcluirAprovacaoPedMat(empresa, obra, codigoItemReq, numPedido, CShort(itemPed), If(podeExcluirAprovacao, "", usuario))
@@ -970,7 +970,7 @@ Public Class DtoDadosAprovacaoRequisicaoCompra
 
             Dim contaAprovTotalApos As Integer
 
-            If (tipoRequisicao = Enumeradores.TipoRequisicaoCompra.Material) Then
+            If (tipoRequisicao = Aprovacao.Enumeradores.TipoRequisicaoCompra.Material) Then
                 ' Recounted inside the transaction, after the delete.
                 contaAprovTotalApos = ConsultarTotalAprovacoesItemRequisicao(empresa, obra, itemPed, codigoItemReq, numPedido)
             Else
@@ -1059,7 +1059,7 @@ Public Class DtoDadosAprovacaoRequisicaoCompra
     ''' numAprovEmpresa as the required count. Failure messages get company, obra, requisition and
     ''' item appended.
     ''' </summary>
-    Private Function ValidarExcluirAprovacaoItemRequisicaoCompra(empresa As Short, obra As String, codigoItemReq As String, itemPed As Integer, numPedido As Integer, numRequisicao As Integer, valor As Double, percentualExtrapolado As Double, valorExtrapolado As Double, usuario As String, numAprovEmpresa As Integer, tipoRequisicao As Enumeradores.TipoRequisicaoCompra) As ResultadoExecucao
+    Private Function ValidarExcluirAprovacaoItemRequisicaoCompra(empresa As Short, obra As String, codigoItemReq As String, itemPed As Integer, numPedido As Integer, numRequisicao As Integer, valor As Double, percentualExtrapolado As Double, valorExtrapolado As Double, usuario As String, numAprovEmpresa As Integer, tipoRequisicao As Aprovacao.Enumeradores.TipoRequisicaoCompra) As ResultadoExecucao
 
         Dim resultado = New ResultadoExecucao()
         Dim dadosAprovacao As New DtoAprovacao()
@@ -1072,7 +1072,7 @@ Public Class DtoDadosAprovacaoRequisicaoCompra
 
         Try
             resultado.Sucesso = True
-            If (tipoRequisicao = Enumeradores.TipoRequisicaoCompra.Material) Then
+            If (tipoRequisicao = Aprovacao.Enumeradores.TipoRequisicaoCompra.Material) Then
 
                 If (ConsultarAprovacaoitemRequisicao(empresa, obra, itemPed, codigoItemReq, numPedido, usuario).RowCount = 0) Then
                     resultado.Sucesso = False
@@ -1126,7 +1126,7 @@ Public Class DtoDadosAprovacaoRequisicaoCompra
                             gerEmp.ConsultarDescricaoEmpresa(empresa) & ControlChars.CrLf & "Obra: " &
                             obra & " - " &
                             gerObras.ConsultarDescricaoObra(empresa, obra) & ControlChars.CrLf & "Requisição: " &
-                            numRequisicao & ControlChars.CrLf & If((tipoRequisicao = Enumeradores.TipoRequisicaoCompra.Material), "Insumo: ", "Serviço: ") & codigoItemReq
+                            numRequisicao & ControlChars.CrLf & If((tipoRequisicao = Aprovacao.Enumeradores.TipoRequisicaoCompra.Material), "Insumo: ", "Serviço: ") & codigoItemReq
 
                 resultado.LimparMensagem()
                 resultado.Mensagem = msgAvisoSaida
@@ -1473,7 +1473,7 @@ Public Class DtoDadosAprovacaoRequisicaoCompra
     ''' check. The flag is 1 when the item is confirmed, already approved by this user, or complete.
     ''' It is passed by reference and tells the caller to skip inserting approvals.
     ''' </summary>
-    Private Function ValidarAprovacaoItem(dadosAprovacao As DtoAprovacao, numeroRequisicao As Integer, ByRef flagRequisicaoConfirmada As Byte, tipoRequisicao As Enumeradores.TipoRequisicaoCompra) As ResultadoExecucao
+    Private Function ValidarAprovacaoItem(dadosAprovacao As DtoAprovacao, numeroRequisicao As Integer, ByRef flagRequisicaoConfirmada As Byte, tipoRequisicao As Aprovacao.Enumeradores.TipoRequisicaoCompra) As ResultadoExecucao
 
         Try
 
@@ -1485,7 +1485,7 @@ Public Class DtoDadosAprovacaoRequisicaoCompra
             resultado.Sucesso = True
 
             'executa as validações inerentes à classe
-            If (tipoRequisicao = Enumeradores.TipoRequisicaoCompra.Material) Then
+            If (tipoRequisicao = Aprovacao.Enumeradores.TipoRequisicaoCompra.Material) Then
                 resultado = ValidarAprovacaoItemRequisicao(dadosAprovacao.CodigoDaEmpresa, DirectCast(dadosAprovacao, DtoDadosAprovacaoRequisicaoCompra).CodigoDaObra, DirectCast(dadosAprovacao, DtoDadosAprovacaoRequisicaoCompra).Insumo, DirectCast(dadosAprovacao, DtoDadosAprovacaoRequisicaoCompra).NumeroDoPedido, DirectCast(dadosAprovacao, DtoDadosAprovacaoRequisicaoCompra).ItemDoPedido, DirectCast(dadosAprovacao, DtoDadosAprovacaoRequisicaoCompra).UsuarioLogado, DirectCast(dadosAprovacao, DtoDadosAprovacaoRequisicaoCompra).QuantidadeAprovacao, flagRequisicaoConfirmada)
             Else
                 resultado = ValidarAprovacaoItemServicoRequisicao(dadosAprovacao.CodigoDaEmpresa, DirectCast(dadosAprovacao, DtoDadosAprovacaoRequisicaoCompra).CodigoDaObra, DirectCast(dadosAprovacao, DtoDadosAprovacaoRequisicaoCompra).Insumo, DirectCast(dadosAprovacao, DtoDadosAprovacaoRequisicaoCompra).NumeroDoPedido, DirectCast(dadosAprovacao, DtoDadosAprovacaoRequisicaoCompra).UsuarioLogado, DirectCast(dadosAprovacao, DtoDadosAprovacaoRequisicaoCompra).QuantidadeAprovacao, flagRequisicaoConfirmada)
@@ -1817,7 +1817,7 @@ Public Class DtoDadosAprovacaoRequisicaoCompra
                         End If
 
                         If (ConsultarAprovacaoitemRequisicao(empresa, obra, CInt(itensDaRequisicao.Fields("ItemPed_Temp").Value), CStr(itensDaRequisicao.Fields("Insumo_temp").Value), CInt(itensDaRequisicao.Fields("NumPedido_temp").Value), Trim(usuario)).RowCount = 0) Then
-                            resultado = AprovarItemRequisicaoCompra(CType(itensDaRequisicao.Fields("Empresa_temp").Value, Integer), CStr(itensDaRequisicao.Fields("Obra_temp").Value), CStr(itensDaRequisicao.Fields("Insumo_temp").Value), CInt(itensDaRequisicao.Fields("ItemPed_Temp").Value), CInt(itensDaRequisicao.Fields("NumPedido_temp").Value), numeroRequisicao, valorTotalRequisicao, Dbl(itensDaRequisicao.Fields("PercExtrapolado_temp").Value), Dbl(itensDaRequisicao.Fields("ValorExtrapolado_temp").Value), usuario, codDepto, codCargo, codJustificativa, obsJustificativa, CType(tpProc, Enumeradores.TipoRequisicaoCompra))
+                            resultado = AprovarItemRequisicaoCompra(CType(itensDaRequisicao.Fields("Empresa_temp").Value, Integer), CStr(itensDaRequisicao.Fields("Obra_temp").Value), CStr(itensDaRequisicao.Fields("Insumo_temp").Value), CInt(itensDaRequisicao.Fields("ItemPed_Temp").Value), CInt(itensDaRequisicao.Fields("NumPedido_temp").Value), numeroRequisicao, valorTotalRequisicao, Dbl(itensDaRequisicao.Fields("PercExtrapolado_temp").Value), Dbl(itensDaRequisicao.Fields("ValorExtrapolado_temp").Value), usuario, codDepto, codCargo, codJustificativa, obsJustificativa, CType(tpProc, Aprovacao.Enumeradores.TipoRequisicaoCompra))
                         End If
 
                         'Verifica se a mensagem veio preenchida, se sim, acumula as mensagens de erro
@@ -1843,7 +1843,7 @@ Public Class DtoDadosAprovacaoRequisicaoCompra
                         End If
 
                         If (ConsultarAprovacaoitemServicoRequisicao(empresa, obra, CStr(itensDaRequisicao.Fields("Serv_ServTemp").Value), CInt(itensDaRequisicao.Fields("NumPedido_ServTemp").Value), Trim(usuario)).RowCount = 0) Then
-                            resultado = AprovarItemRequisicaoCompra(CType(itensDaRequisicao.Fields("Empresa_ServTemp").Value, Integer), CStr(itensDaRequisicao.Fields("Obra_ServTemp").Value), CStr(itensDaRequisicao.Fields("Serv_ServTemp").Value), CInt(itensDaRequisicao.Fields("ItemPed_ServTemp").Value), CInt(itensDaRequisicao.Fields("NumPedido_ServTemp").Value), numeroRequisicao, valorTotalRequisicao, 0.0R, 0.0R, usuario, codDepto, codCargo, codJustificativa, obsJustificativa, CType(tpProc, Enumeradores.TipoRequisicaoCompra))
+                            resultado = AprovarItemRequisicaoCompra(CType(itensDaRequisicao.Fields("Empresa_ServTemp").Value, Integer), CStr(itensDaRequisicao.Fields("Obra_ServTemp").Value), CStr(itensDaRequisicao.Fields("Serv_ServTemp").Value), CInt(itensDaRequisicao.Fields("ItemPed_ServTemp").Value), CInt(itensDaRequisicao.Fields("NumPedido_ServTemp").Value), numeroRequisicao, valorTotalRequisicao, 0.0R, 0.0R, usuario, codDepto, codCargo, codJustificativa, obsJustificativa, CType(tpProc, Aprovacao.Enumeradores.TipoRequisicaoCompra))
                         End If
 
                         'Verifica se a mensagem veio preenchida, se sim, acumula as mensagens de erro
@@ -1909,7 +1909,7 @@ Public Class DtoDadosAprovacaoRequisicaoCompra
     ''' confirmed item whose count differs. Example: 2 required and 1 recorded; this user approves,
     ''' the count becomes 2 on an unconfirmed item, and Confirmado becomes 1.
     ''' </summary>
-    Public Function AprovarItemRequisicaoCompra(empresa As Integer, obra As String, codigoItemReq As String, itemPed As Integer, numPedido As Integer, numRequisicao As Integer, valor As Double, percentualExtrapolado As Double, valorExtrapolado As Double, usuario As String, departamento As String, cargo As String, codJustificativa As Integer, obsJustificativa As String, tipoRequisicao As Enumeradores.TipoRequisicaoCompra) As ResultadoExecucao
+    Public Function AprovarItemRequisicaoCompra(empresa As Integer, obra As String, codigoItemReq As String, itemPed As Integer, numPedido As Integer, numRequisicao As Integer, valor As Double, percentualExtrapolado As Double, valorExtrapolado As Double, usuario As String, departamento As String, cargo As String, codJustificativa As Integer, obsJustificativa As String, tipoRequisicao As Aprovacao.Enumeradores.TipoRequisicaoCompra) As ResultadoExecucao
 
         Dim resultado = New ResultadoExecucao()
         Dim geraPedidos = New GerItensPedidos()
@@ -1928,7 +1928,7 @@ Public Class DtoDadosAprovacaoRequisicaoCompra
         Try
             resultado.Sucesso = True
 
-            If (tipoRequisicao = Enumeradores.TipoRequisicaoCompra.Material) Then
+            If (tipoRequisicao = Aprovacao.Enumeradores.TipoRequisicaoCompra.Material) Then
                 item = geraPedidos.ConsultarItemPedidoPorChave(empresa, codigoItemReq, itemPed, numPedido, obra)
             Else
                 itemServico = geraPedidos.ConsultarItemPedidoDeServicoPorChave(empresa, numPedido, obra, codigoItemReq)
@@ -1963,7 +1963,7 @@ Public Class DtoDadosAprovacaoRequisicaoCompra
                 ' departments.
                 For Each aprovacaoInfo As AprovacaoPedMatInfo In listaSeqPendAprovAbaixoSeqUsuarioLog
 
-                    If (tipoRequisicao = Enumeradores.TipoRequisicaoCompra.Material) Then
+                    If (tipoRequisicao = Aprovacao.Enumeradores.TipoRequisicaoCompra.Material) Then
                         cotacao.InserirAprovacaoPedMat(CType(empresa, Short), obra, codigoItemReq, numPedido, CType(itemPed, Short), usuario, DateTime.Now, aprovacaoInfo.CodDep_ApPedM, aprovacaoInfo.CodCargo_ApPedM, aprovacaoInfo.NumJusAprov_ApPedM)
                     Else
                         cotacao.InserirAprovacaoPedServicos(CType(empresa, Short), obra, codigoItemReq, numPedido, usuario, DateTime.Now, aprovacaoInfo.CodDep_ApPedM, aprovacaoInfo.CodCargo_ApPedM, aprovacaoInfo.NumJusAprov_ApPedM)
@@ -1976,7 +1976,7 @@ Public Class DtoDadosAprovacaoRequisicaoCompra
 
             If (podeConfirmarRequisicao = 1) Then
 
-                If (tipoRequisicao = Enumeradores.TipoRequisicaoCompra.Material) Then
+                If (tipoRequisicao = Aprovacao.Enumeradores.TipoRequisicaoCompra.Material) Then
                     contaAprovTotal = ConsultarTotalAprovacoesItemRequisicao(empresa, obra, itemPed, codigoItemReq, numPedido)
 
                     ' item.Confirmado_temp is the value read before the inserts. The new value is
@@ -2092,7 +2092,7 @@ Public Class DtoDadosAprovacaoRequisicaoCompra
     ''' is added only if the count is still short. Example: 3 required, 1 recorded, 3 pending: two
     ''' pending rows are added, the count hits 3, and the user's own row is left out.
     ''' </summary>
-    Private Function PrepararListaDeAprovacoesDoUsuario(dadosAprovacao As DtoAprovacao, tipoRequisicao As Enumeradores.TipoRequisicaoCompra) As List(Of AprovacaoPedMatInfo)
+    Private Function PrepararListaDeAprovacoesDoUsuario(dadosAprovacao As DtoAprovacao, tipoRequisicao As Aprovacao.Enumeradores.TipoRequisicaoCompra) As List(Of AprovacaoPedMatInfo)
         Try
             Dim listaSeqPendAprovAbaixoSeqUsuarioLog As New List(Of AprovacaoPedMatInfo)
             Dim listaInserir As DtoDepartamento()
@@ -2101,7 +2101,7 @@ Public Class DtoDadosAprovacaoRequisicaoCompra
             Dim contAprovTotal As Integer
             Dim numJusAprov As Integer
 
-            If (tipoRequisicao = Enumeradores.TipoRequisicaoCompra.Material) Then
+            If (tipoRequisicao = Aprovacao.Enumeradores.TipoRequisicaoCompra.Material) Then
                 contAprovTotal = ConsultarTotalAprovacoesItemRequisicao(dadosAprovacao.CodigoDaEmpresa, DirectCast(dadosAprovacao, DtoDadosAprovacaoRequisicaoCompra).CodigoDaObra, DirectCast(dadosAprovacao, DtoDadosAprovacaoRequisicaoCompra).ItemDoPedido, DirectCast(dadosAprovacao, DtoDadosAprovacaoRequisicaoCompra).Insumo, DirectCast(dadosAprovacao, DtoDadosAprovacaoRequisicaoCompra).NumeroDoPedido)
             Else
                 contAprovTotal = ConsultarTotalAprovacoesItemServicoRequisicao(dadosAprovacao.CodigoDaEmpresa, DirectCast(dadosAprovacao, DtoDadosAprovacaoRequisicaoCompra).CodigoDaObra, DirectCast(dadosAprovacao, DtoDadosAprovacaoRequisicaoCompra).Insumo, DirectCast(dadosAprovacao, DtoDadosAprovacaoRequisicaoCompra).NumeroDoPedido)
@@ -2156,7 +2156,7 @@ Public Class DtoDadosAprovacaoRequisicaoCompra
     ''' Sets Confirmado on the item to valorConfirmacao; only 0 or 1 is accepted. Any type other
     ''' than Material is treated as a service item.
     ''' </summary>
-    Public Function GravarConfirmacaoItemRequisicaoCompra(empresa As Integer, obra As String, codigoItemReq As String, itemPedido As Integer, numPedido As Integer, valorConfirmacao As Integer, usuarioConfirmacao As String, tipoRequisicao As Enumeradores.TipoRequisicaoCompra) As ResultadoExecucao
+    Public Function GravarConfirmacaoItemRequisicaoCompra(empresa As Integer, obra As String, codigoItemReq As String, itemPedido As Integer, numPedido As Integer, valorConfirmacao As Integer, usuarioConfirmacao As String, tipoRequisicao As Aprovacao.Enumeradores.TipoRequisicaoCompra) As ResultadoExecucao
         Dim item = New Repositorio.ItensCot_tempInfo()
         Dim itemLocal = New Repositorio.ItensCot_temp()
         Dim itemServLocal = New Repositorio.ItensCotServ_temp()
@@ -2173,7 +2173,7 @@ Public Class DtoDadosAprovacaoRequisicaoCompra
             End If
 
             Select Case tipoRequisicao
-                Case Enumeradores.TipoRequisicaoCompra.Material
+                Case Aprovacao.Enumeradores.TipoRequisicaoCompra.Material
                     itemLocal = geraPedidos.ConsultarItemPedidoPorChave(empresa, codigoItemReq, itemPedido, numPedido, obra)
 
                     If (itemLocal.RowCount > 0) Then

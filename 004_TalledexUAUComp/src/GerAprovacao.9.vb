@@ -10,42 +10,42 @@ Partial Public Class GerAprovacao
     Inherits UAU.Comp.DtoAprovacao
 
 
-    Public Function ConsultarProcessoAprovadoPorTipo(tipo As Enumeradores.TipoProcessoPainelAprovacao, login As String, Optional empresaObra As String = "", Optional departamento As String = "", Optional cargo As String = "", Optional tipoRequisicaoCompra As Enumeradores.TipoProcessoPainelAprovacao = Enumeradores.TipoProcessoPainelAprovacao.Requisicao, Optional visualizarValoresObra As Boolean = False) As Recordset
+    Public Function ConsultarProcessoAprovadoPorTipo(tipo As Aprovacao.Enumeradores.TipoProcessoPainelAprovacao, login As String, Optional empresaObra As String = "", Optional departamento As String = "", Optional cargo As String = "", Optional tipoRequisicaoCompra As Aprovacao.Enumeradores.TipoProcessoPainelAprovacao = Aprovacao.Enumeradores.TipoProcessoPainelAprovacao.Requisicao, Optional visualizarValoresObra As Boolean = False) As Recordset
         Try
             Dim rs As New UAUrecordset()
             Dim ConfiguracoesUAU As New GerConfiguracoesUAU()
 
             Select Case tipo
-                Case Enumeradores.TipoProcessoPainelAprovacao.DVQ
+                Case Aprovacao.Enumeradores.TipoProcessoPainelAprovacao.DVQ
                     Dim procPagamento As New GerProcessoPagamento()
                     rs = procPagamento.ConsultarDVQAprovadoPorUsuarioEmpresaObra(login, empresaObra)
 
-                Case Enumeradores.TipoProcessoPainelAprovacao.Pagamento
+                Case Aprovacao.Enumeradores.TipoProcessoPainelAprovacao.Pagamento
                     Dim procPagamento As New GerProcessoPagamento()
                     rs = procPagamento.ConsultarPagamentoAprovadoPorUsuarioEmpresaObra(login, empresaObra)
 
-                Case Enumeradores.TipoProcessoPainelAprovacao.Medicao
+                Case Aprovacao.Enumeradores.TipoProcessoPainelAprovacao.Medicao
                     Dim medicao As New GerMedicao()
                     rs = medicao.ConsultarMedicaoAprovadaPorUsuarioEmpresaObra(login, empresaObra, 0, 0, 0)
 
-                Case Enumeradores.TipoProcessoPainelAprovacao.Cotacao
+                Case Aprovacao.Enumeradores.TipoProcessoPainelAprovacao.Cotacao
                     rs = ConsultarTipoProcessoCotacaoAprovado(login, empresaObra)
 
-                Case Enumeradores.TipoProcessoPainelAprovacao.ConfirmaCotacao
+                Case Aprovacao.Enumeradores.TipoProcessoPainelAprovacao.ConfirmaCotacao
                     Dim simulacoes As New GerSimulacao()
                     rs = simulacoes.ConsultarConfCotacaoAprovadoPorUsuarioEmpresaObra(login, empresaObra, 0, 0)
 
-                Case Enumeradores.TipoProcessoPainelAprovacao.Contrato
+                Case Aprovacao.Enumeradores.TipoProcessoPainelAprovacao.Contrato
                     Dim contratos As New GerContratos()
                     rs = contratos.ConsultarContratoAprovadoPorUsuarioEmpresaObra(login, empresaObra)
 
-                Case Enumeradores.TipoProcessoPainelAprovacao.Pedidos
+                Case Aprovacao.Enumeradores.TipoProcessoPainelAprovacao.Pedidos
                     Dim itensPedidosCompra As New GerItensPedidos()
-                    rs = itensPedidosCompra.ConsultarPedidoCompraAprovadoPorUsuarioEmpresaObra(login, empresaObra, 0, -1, Enumeradores.EnTipoPedido.Material_Servico)
+                    rs = itensPedidosCompra.ConsultarPedidoCompraAprovadoPorUsuarioEmpresaObra(login, empresaObra, 0, -1, Aprovacao.Enumeradores.EnTipoPedido.Material_Servico)
 
-                Case Enumeradores.TipoProcessoPainelAprovacao.Planejamento
-                    rs = ConsultarTipoProcessoPlanejamento(login, empresaObra, Enumeradores.EnTipoConsultaAprovacao.Aprovados, departamento, cargo, 1, visualizarValoresObra)
-                Case Enumeradores.TipoProcessoPainelAprovacao.Requisicao
+                Case Aprovacao.Enumeradores.TipoProcessoPainelAprovacao.Planejamento
+                    rs = ConsultarTipoProcessoPlanejamento(login, empresaObra, Aprovacao.Enumeradores.EnTipoConsultaAprovacao.Aprovados, departamento, cargo, 1, visualizarValoresObra)
+                Case Aprovacao.Enumeradores.TipoProcessoPainelAprovacao.Requisicao
                     rs = ConsultarRequisicaoCompraComAprovUsuario(login, empresaObra, tipoRequisicaoCompra)
                 Case Else
                     Throw New Exception("Foi informado um tipo de processo inválido.")
@@ -169,7 +169,7 @@ Partial Public Class GerAprovacao
         End Try
     End Function
 
-    Public Function ConsultarTipoProcessoMedicao(login As String, tipoConsulta As Enumeradores.EnTipoConsultaAprovacao, Optional empresaObra As String = "", Optional departamento As String = "", Optional cargo As String = "") As Recordset
+    Public Function ConsultarTipoProcessoMedicao(login As String, tipoConsulta As Aprovacao.Enumeradores.EnTipoConsultaAprovacao, Optional empresaObra As String = "", Optional departamento As String = "", Optional cargo As String = "") As Recordset
         Try
             Dim medicao As New GerMedicao()
             Dim rs As New UAUrecordset()
@@ -183,7 +183,7 @@ Partial Public Class GerAprovacao
         End Try
     End Function
 
-    Public Function ConsultarTipoProcessoCotacao(login As String, Optional empresaObra As String = "", Optional departamento As String = "", Optional cargo As String = "", Optional tipoConsulta As Enumeradores.EnTipoConsultaAprovacao = Enumeradores.EnTipoConsultaAprovacao.Pendentes) As Recordset
+    Public Function ConsultarTipoProcessoCotacao(login As String, Optional empresaObra As String = "", Optional departamento As String = "", Optional cargo As String = "", Optional tipoConsulta As Aprovacao.Enumeradores.EnTipoConsultaAprovacao = Aprovacao.Enumeradores.EnTipoConsultaAprovacao.Pendentes) As Recordset
         Try
             Dim rs As New UAUrecordset()
             Dim cotacaoRepo As New Repositorio.Cotacao()
@@ -197,7 +197,7 @@ Partial Public Class GerAprovacao
 
     End Function
 
-    Public Function ConsultarTipoProcessoCotacaoQUERY(login As String, Optional empresasObras As String = "", Optional departamento As String = "", Optional cargo As String = "", Optional tipoConsulta As Enumeradores.EnTipoConsultaAprovacao = Enumeradores.EnTipoConsultaAprovacao.Pendentes) As String
+    Public Function ConsultarTipoProcessoCotacaoQUERY(login As String, Optional empresasObras As String = "", Optional departamento As String = "", Optional cargo As String = "", Optional tipoConsulta As Aprovacao.Enumeradores.EnTipoConsultaAprovacao = Aprovacao.Enumeradores.EnTipoConsultaAprovacao.Pendentes) As String
         Try
             Dim simulacao As New GerCotacao()
             Dim Query As String = String.Format("INNER JOIN ({0}) AS TabCotacao ON Simulacoes.NumCot_sml = TabCotacao.CodCotacao AND Simulacoes.Empresa_sml = TabCotacao.CodEmpresa", simulacao.MontaConsultaCotacoesMob(login, -1, -1, empresasObras, Nothing, tipoConsulta))
@@ -226,7 +226,7 @@ Partial Public Class GerAprovacao
         End Try
     End Function
 
-    Public Function ConsultarTipoProcessoCotacaoAprovadoQUERY(login As String, empresasObras As String, Optional tipoConsulta As Enumeradores.EnTipoConsultaAprovacao = Enumeradores.EnTipoConsultaAprovacao.Pendentes) As String
+    Public Function ConsultarTipoProcessoCotacaoAprovadoQUERY(login As String, empresasObras As String, Optional tipoConsulta As Aprovacao.Enumeradores.EnTipoConsultaAprovacao = Aprovacao.Enumeradores.EnTipoConsultaAprovacao.Pendentes) As String
         Try
             Dim rs As New UAUrecordset()
             Dim rsClone As New UAUrecordset()
@@ -252,7 +252,7 @@ Partial Public Class GerAprovacao
         End Try
     End Function
 
-    Private Function MontarCrossApplySequenciaAprovador(usuario As String, departamento As String, cargo As String, tipoConsulta As Enumeradores.EnTipoConsultaAprovacao) As String
+    Private Function MontarCrossApplySequenciaAprovador(usuario As String, departamento As String, cargo As String, tipoConsulta As Aprovacao.Enumeradores.EnTipoConsultaAprovacao) As String
         Dim sql As New StringBuilder()
         departamento = If(departamento, "").Trim
         cargo = If(cargo, "").Trim
@@ -354,7 +354,7 @@ Partial Public Class GerAprovacao
     IIf(String.IsNullOrEmpty(departamento.Trim),
     "",
     String.Format("and ul.Depto_ul = '{0}'", Replace(departamento, "'", "''"))),
-    If(tipoConsulta = Enumeradores.EnTipoConsultaAprovacao.Pendentes, " And ((ae.ControlarSeq_ApEmp = 0) 
+    If(tipoConsulta = Aprovacao.Enumeradores.EnTipoConsultaAprovacao.Pendentes, " And ((ae.ControlarSeq_ApEmp = 0) 
 																				or (ae.ControlarSeq_ApEmp = 1 
 																				AND   ul.Depto_ul = (SELECT aed2.CodDep_ApEmpDep
 																							                                                          FROM AprovEmpDepartamento aed2
@@ -371,7 +371,7 @@ Partial Public Class GerAprovacao
     IIf(String.IsNullOrEmpty(cargo.Trim),
     "",
     String.Format("AND ul.Cargo_ul = '{0}'", Replace(cargo, "'", "''"))),
-    If(tipoConsulta = Enumeradores.EnTipoConsultaAprovacao.Pendentes,
+    If(tipoConsulta = Aprovacao.Enumeradores.EnTipoConsultaAprovacao.Pendentes,
     " AND ((ae.ControlarSeq_ApEmp = 0) or (ae.ControlarSeq_ApEmp = 1  
                                 							                                                    AND   ul.Depto_ul = (SELECT FaixaAprovDepartamento.CodCadDepartamentos_fApDep
                                 								                                                          FROM FaixaAprovDepartamento faixa

@@ -770,7 +770,7 @@ Public Class GerCategorias
         End Try
     End Function
 
-    Private Function validarCodigoImportacao(ByVal codigo As String, ByVal dados As UAUADODB.Recordset, ByVal categorias) As StringBuilder
+    Private Function validarCodigoImportacao(ByVal codigo As String, ByVal dados As UAUADODB.Recordset, ByVal categorias As Object) As StringBuilder
         Dim sbErro As New StringBuilder
         Try
             If Not MetodosGerais.CampoValido(codigo, Enumeradores.TipoDoCampo.Texto, 30) Then

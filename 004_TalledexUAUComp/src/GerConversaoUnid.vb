@@ -15,7 +15,7 @@ Public Class GerConversaoUnid
     ''' no conversion pair exists or the round trip differs from the original. bytTipo 0 multiplies
     ''' by the factor and 1 divides.
     ''' </summary>
-    Public Function Converter(ByVal bytTipo As Byte, ByVal decValor, ByRef decValorConv, ByVal strUnidade As String, ByVal strUnidConv As String, Optional ByVal intQtdeFormat As Integer = 0, Optional ByVal blnValidacao As Boolean = False, Optional ByVal blnValidarVolta As Boolean = True, Optional ByRef strMsgRet As String = "", Optional ByVal insumo As String = "") As Boolean
+    Public Function Converter(ByVal bytTipo As Byte, ByVal decValor As Object, ByRef decValorConv As Object, ByVal strUnidade As String, ByVal strUnidConv As String, Optional ByVal intQtdeFormat As Integer = 0, Optional ByVal blnValidacao As Boolean = False, Optional ByVal blnValidarVolta As Boolean = True, Optional ByRef strMsgRet As String = "", Optional ByVal insumo As String = "") As Boolean
 
         Dim retorno As Boolean = False
 
@@ -175,8 +175,8 @@ Public Class GerConversaoUnid
     ''' Responsável por converter a quantidade de acordo com a unidade inserida pelo usuário.
     ''' </summary>
     Public Function ConverterUnidadeInsumoEspecifico(ByVal tipo As Byte,
-                                                     ByVal decValor,
-                                                     ByRef decValorConv,
+                                                     ByVal decValor As Object,
+                                                     ByRef decValorConv As Object,
                                                      ByVal codUnidade As String,
                                                      ByVal codUnidConv As String,
                                                      ByVal insumo As String,

@@ -513,7 +513,7 @@ Partial Public Class GerPessoas
                 pessoasDoc = ConsultaPessoaDocPorTipoDocumento(pessoaDocInfo.CodPes_Doc, pessoaDocInfo.Tipo_Doc)
                 If pessoasDoc.RowCount = 0 Then
                     If validaInfo Then
-                        If gerPermissoes.UsuarioPossuiPermissao(usuarioLogado, EnumPermissao.GECLI, EnumPermissaoUAU.Inclusao).TemPermissao Then
+                        If gerPermissoes.UsuarioPossuiPermissao(usuarioLogado, ProgramasPermUAU.GECLI, EnumPermissaoUAU.Inclusao).TemPermissao Then
                             InserirPessoasDoc(pessoaDocInfo)
                         End If
                     Else
@@ -521,7 +521,7 @@ Partial Public Class GerPessoas
                     End If
                 ElseIf pessoasDoc.RowCount > 0 Then
                     If validaInfo Then
-                        If gerPermissoes.UsuarioPossuiPermissao(usuarioLogado, EnumPermissao.GECLI, EnumPermissaoUAU.Alteracao).TemPermissao Then
+                        If gerPermissoes.UsuarioPossuiPermissao(usuarioLogado, ProgramasPermUAU.GECLI, EnumPermissaoUAU.Alteracao).TemPermissao Then
                             AlterarPessoasDoc(pessoaDocInfo)
                         End If
                     Else

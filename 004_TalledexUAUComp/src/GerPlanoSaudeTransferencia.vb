@@ -6,6 +6,9 @@
 Public Class GerPlanoSaudeTransferencia
     Implements IDisposable
 
+    ' Zero: no filter on that key.
+    Private Const cteZero As Integer = 0
+
     Public Sub GravaPlanoSaudeTransf(ByVal infoPlanoSaudeTransf As Repositorio.PlanoSaudeTransferenciaInfo)
         Try
             Using planoSaudeTransf As New Repositorio.PlanoSaudeTransferencia

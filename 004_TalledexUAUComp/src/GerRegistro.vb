@@ -607,7 +607,7 @@ Public Class GerRegistro
            Try
                Dim objSql As New SqlClientEntity
                Dim objConsulta As New UAUADODB.Recordset
-               Dim utl As New UAUADODB.clsCrypto
+               Dim utl As New clsCrypto
 
                Sql = "SELECT SERVERPROPERTY('ServerName') AS 'NomeServidor', name AS 'NomeBD', CONVERT(VARCHAR(19), crdate, 120) AS 'DataCriacaoBD' FROM [master].dbo.sysdatabases WHERE name = '" & Replace(NomeBancoDados, "'", "''") & "'"
                Dim rs As UAUADODB.Recordset

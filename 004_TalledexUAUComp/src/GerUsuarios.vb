@@ -187,7 +187,7 @@ Public Class GerUsuarios
         ' the reference day are included.
         objUsuario.Where.DataAlt_usr.Value = CDate(strdtReferencia).Date
         objUsuario.Where.LoginSiteuau_usr.Operator = WhereParameter.Operand.IsNotNull
-        objUsuario.Query.Load(Repositorio.WhereParameter.Conj.AND_)
+        objUsuario.Query.Load(WhereParameter.Conj.AND_)
 
         dtNova = MetodosGerais.RetornaDataTable(objUsuario.DefaultView)
 
@@ -992,7 +992,7 @@ Public Class GerUsuarios
                 .Where.Login_usr.Value = login
                 .Where.Login_usr.Operator = WhereParameter.Operand.Not_Equal
                 .Where.Grupo_usr.Value = grupo
-                .Query.Load(Repositorio.WhereParameter.Conj.AND_)
+                .Query.Load(WhereParameter.Conj.AND_)
 
                 If .RowCount > 0 Then
                     objResultado.Sucesso = True
@@ -1024,7 +1024,7 @@ Public Class GerUsuarios
                 .Query.AddResultColumn(Pendencia.ColumnNames.QuemR_Pen)
                 .Where.QuemR_Pen.Value = login
                 .Where.Status_pen.Value = 0 'Pendetes
-                .Query.Load(Repositorio.WhereParameter.Conj.AND_)
+                .Query.Load(WhereParameter.Conj.AND_)
 
                 If .RowCount > 0 Then
                     objResultado.Sucesso = True
@@ -1054,7 +1054,7 @@ Public Class GerUsuarios
                 .Query.AddResultColumn(Atendimento.ColumnNames.UsrRespon_atd)
                 .Where.UsrRespon_atd.Value = login
                 .Where.Status_atd.Value = 0 'Aberto
-                .Query.Load(Repositorio.WhereParameter.Conj.AND_)
+                .Query.Load(WhereParameter.Conj.AND_)
 
                 If .RowCount > 0 Then
                     objResultado.Sucesso = True
@@ -1083,7 +1083,7 @@ Public Class GerUsuarios
             objHierarquia = New HierarquiaIntegrante
             objResultado = New Usuario.ResultadoExecucaoUsuario
 
-            objHierarquia.Query.AddResultColumn(HierarquiaIntegrante.ColumnNames.Login_usr)
+            objHierarquia.Query.AddResultColumn(Usuarios.ColumnNames.Login_usr)
             objHierarquia.Joins.Add("Usuarios")
             objHierarquia.Joins("Usuarios").CodPes_hqi.JoinColumn = Usuarios.ColumnNames.CodPes_usr
 
@@ -1091,7 +1091,7 @@ Public Class GerUsuarios
             objUsuario.Where.Login_usr.Value = login
             objHierarquia.Query.AddWhereParemeter(objUsuario.Where.Login_usr)
 
-            objHierarquia.Query.Load(Repositorio.WhereParameter.Conj.AND_)
+            objHierarquia.Query.Load(WhereParameter.Conj.AND_)
             If objHierarquia.RowCount > 0 Then
                 objResultado.Sucesso = True
                 objResultado.AddMensagem("Usuário faz parte de uma hierarquia de comissão, não poderá ser representante do grupo!")
@@ -1160,7 +1160,7 @@ Public Class GerUsuarios
                 objUsuario = New Usuarios
                 objUsuario.Where.Login_usr.Value = login
                 .Query.AddWhereParemeter(objUsuario.Where.Login_usr)
-                .Query.Load(Repositorio.WhereParameter.Conj.AND_)
+                .Query.Load(WhereParameter.Conj.AND_)
 
                 If .RowCount > 0 Then
                     objResultado.Sucesso = True
@@ -1188,7 +1188,7 @@ Public Class GerUsuarios
                 .Query.AddResultColumn(Usuarios.ColumnNames.CodTelefoneNet_usr)
                 .Query.AddResultColumn(Usuarios.ColumnNames.CodLoginExpNet_usr)
                 .Where.Login_usr.Value = login
-                .Query.Load(Repositorio.WhereParameter.Conj.AND_)
+                .Query.Load(WhereParameter.Conj.AND_)
             End With
 
             Return objUsuario
@@ -2310,7 +2310,7 @@ Public Class GerUsuarios
                                            UsrLot.Parameters.Cargo_ul, _
                                            DAL.WhereParameter.Operand.Equal).JoinColumn = Cargos.ColumnNames.Cod_cad
                 .Where.User_ul.Value = usuario
-                .Query.Load(Repositorio.WhereParameter.Conj.AND_)
+                .Query.Load(WhereParameter.Conj.AND_)
 
             End With
 
@@ -2413,7 +2413,7 @@ Public Class GerUsuarios
                 Dim objUsrLot As New UsrLot
                 objUsrLot.Where.Depto_ul.Value = depto
                 .Query.AddWhereParemeter(objUsrLot.Where.Depto_ul)
-                .Query.Load(Repositorio.WhereParameter.Conj.AND_)
+                .Query.Load(WhereParameter.Conj.AND_)
 
                 If .RowCount > 0 Then
                     objResultado.Sucesso = True
@@ -2579,7 +2579,7 @@ Public Class GerUsuarios
                 Dim objPrg As New Programas
                 objPrg.Where.Cod_prg.Value = Global.System.DBNull.Value
                 .Query.AddWhereParemeter(objPrg.Where.Cod_prg)
-                .Query.Load(Repositorio.WhereParameter.Conj.AND_)
+                .Query.Load(WhereParameter.Conj.AND_)
 
                 If Not .DefaultView.EOF Then
                     ' Each code is followed by a space inside the message. Example: codes X1 and
@@ -2615,7 +2615,7 @@ Public Class GerUsuarios
                 .Query.AddResultColumn(UsrProg.ColumnNames.Atrib_up)
                 .Query.AddResultColumn(UsrProg.ColumnNames.Quem_up)
                 .Where.User_up.Value = loginUsrOrigem
-                .Query.Load(Repositorio.WhereParameter.Conj.AND_)
+                .Query.Load(WhereParameter.Conj.AND_)
             End With
 
             Return objPermissaoUsrOrigem
@@ -2637,7 +2637,7 @@ Public Class GerUsuarios
                 .Query.AddResultColumn(ObrUsrPerm.ColumnNames.Nivel_po)
                 .Query.AddResultColumn(ObrUsrPerm.ColumnNames.Quem_po)
                 .Where.Usr_po.Value = loginUsrOrig
-                .Query.Load(Repositorio.WhereParameter.Conj.AND_)
+                .Query.Load(WhereParameter.Conj.AND_)
             End With
 
             Return objUsrObraPermissao
@@ -2660,7 +2660,7 @@ Public Class GerUsuarios
             objLogPerm = New LogPermissao
             objLogPerm.Aggregate.Num_LogPerm.Function = AggregateParameter.Func.Max
             objLogPerm.Aggregate.Num_LogPerm.Alias = "MaxNumLogPerm"
-            objLogPerm.Query.Load(Repositorio.WhereParameter.Conj.AND_)
+            objLogPerm.Query.Load(WhereParameter.Conj.AND_)
 
 
             ' MAX over an empty table yields NULL, tested through the alias, so the first log row
@@ -2692,7 +2692,7 @@ Public Class GerUsuarios
             objObrUsr.Where.Usr_uo.Value = usrLogin
             objObrUsr.Where.Emp_uo.Value = empresa
             objObrUsr.Where.Obr_uo.Value = obra
-            objObrUsr.Query.Load(Repositorio.WhereParameter.Conj.AND_)
+            objObrUsr.Query.Load(WhereParameter.Conj.AND_)
 
             Return objObrUsr.RowCount > 0
         Catch ex As Exception
@@ -2710,7 +2710,7 @@ Public Class GerUsuarios
             objObrUsr.Where.Usr_uo.Value = usrLogin
             objObrUsr.Where.Emp_uo.Value = empresa
             ' A link to any obra of the company counts.
-            objObrUsr.Query.Load(Repositorio.WhereParameter.Conj.AND_)
+            objObrUsr.Query.Load(WhereParameter.Conj.AND_)
 
             Return objObrUsr.RowCount > 0
         Catch ex As Exception
@@ -2802,7 +2802,7 @@ Public Class GerUsuarios
                 .Joins("Usuarios").UsrCopia_upc.JoinColumn = Usuarios.ColumnNames.Login_usr
                 .Where.Usr_upc.Value = login
                 .Query.GenerateSQL(WhereParameter.Conj.AND_)
-                .Query.Load(Repositorio.WhereParameter.Conj.AND_)
+                .Query.Load(WhereParameter.Conj.AND_)
             End With
 
             Return objPermCopia
@@ -2832,7 +2832,7 @@ Public Class GerUsuarios
                 .Query.AddResultColumn(UsrPermCopia.ColumnNames.Usr_upc)
                 .Where.Usr_upc.Value = infoUsrPermCopia.Usr_upc
                 .Where.UsrCopia_upc.Value = infoUsrPermCopia.UsrCopia_upc
-                .Query.Load(Repositorio.WhereParameter.Conj.AND_)
+                .Query.Load(WhereParameter.Conj.AND_)
 
                 ' Exactly one row means the pair is already registered.
                 If .RowCount = 1 Then
@@ -2860,7 +2860,7 @@ Public Class GerUsuarios
     Public Function ListarUsuariosAD(dominio As String, usuario As String, configOu As Integer) As ADODB.Recordset
         Dim searchRoot As System.DirectoryServices.DirectoryEntry
         Dim ouUsuario As String
-        Dim impersonate As Seguranca.Impersonate.IImpersonateUser
+        Dim impersonate As Talledex.UAU.Seguranca.Impersonate.IImpersonateUser
         Dim rsUsuariosAD As ADODB.Recordset
         Dim listUsuariosVinculadosUAU As List(Of String)
         Dim objUsuarios As Usuarios
@@ -2869,7 +2869,7 @@ Public Class GerUsuarios
             ' *** Bind to the users container. *** 
             searchRoot = New System.DirectoryServices.DirectoryEntry("LDAP://" & dominio)
             ouUsuario = String.Empty
-            impersonate = FabricaServicos.CriarInstanciaObjeto(Of Seguranca.Impersonate.IImpersonateUser)()
+            impersonate = FabricaServicos.CriarInstanciaObjeto(Of Talledex.UAU.Seguranca.Impersonate.IImpersonateUser)()
 
             ' Every character except letters, digits, dot, underscore and @ is stripped from the
             ' search text. The characters that carry meaning in an LDAP filter (asterisk,
@@ -3185,7 +3185,7 @@ Public Class GerUsuarios
             Dim objGBT As New Usuarios
 
             objGBT.Where.UsuarioAD_usr.Operator = WhereParameter.Operand.IsNotNull
-            objGBT.Query.Load(Repositorio.WhereParameter.Conj.AND_)
+            objGBT.Query.Load(WhereParameter.Conj.AND_)
 
             Return objGBT
 
@@ -3201,7 +3201,7 @@ Public Class GerUsuarios
             objUsuario = New Usuarios
 
             objUsuario.Where.UsuarioAD_usr.Value = LoginUsuarioAD
-            objUsuario.Query.Load(Repositorio.WhereParameter.Conj.AND_)
+            objUsuario.Query.Load(WhereParameter.Conj.AND_)
 
             Return objUsuario
         Catch ex As Exception
@@ -3284,7 +3284,7 @@ Public Class GerUsuarios
                 .Where.Email_usr.Value = "''"
 
                 .Query.AddOrderBy(Repositorio.Usuarios.ColumnNames.Nome_usr, DAL.WhereParameter.Dir.ASC)
-                .Query.Load(Repositorio.WhereParameter.Conj.AND_)
+                .Query.Load(WhereParameter.Conj.AND_)
             End With
 
             Return usrMgr

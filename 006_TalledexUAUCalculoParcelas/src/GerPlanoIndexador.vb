@@ -24,7 +24,7 @@ Public Class GerPlanoIndexador
                         ' (group 1, Jan), (group 2, Jan), (group 1, Feb). ToList returns a new
                         ' list, so callers can reorder or extend it without touching the cached
                         ' list.
-                        Return ListaPlanoIndexador.Select(Function(item) item).OrderBy(Function(i) i.GrupoIdx_pidx_3).OrderBy(Function(i) i.Data_pidx_0).ToList
+                        Return ListaPlanoIndexador.Select(Function(item) item).OrderBy(Function(i) i.GrupoIdx_pidx).OrderBy(Function(i) i.Data_pidx).ToList
                     End SyncLock
                 End If
             Catch ex As Exception

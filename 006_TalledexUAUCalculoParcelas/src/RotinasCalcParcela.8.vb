@@ -229,9 +229,9 @@ Partial Public Class RotinasCalcParcela
                 Return 0
             End If
 
-            dtmDataAux = VetPlanoIdx.Item(intLin).Data_pidx_0
-            strIdxReaj = VetPlanoIdx.Item(intLin).IdxReaj_pidx_1
-            strTipoIdx = VetPlanoIdx.Item(intLin).Tipo_idx_2
+            dtmDataAux = VetPlanoIdx.Item(intLin).Data_pidx
+            strIdxReaj = VetPlanoIdx.Item(intLin).IdxReaj_pidx
+            strTipoIdx = VetPlanoIdx.Item(intLin).Tipo_idx
             dblValorReaujust = 0
 
             'Adiciona 1 mês da data do plano, pois ao prestar contas é mostrado a data anterior do índice
@@ -243,7 +243,7 @@ Partial Public Class RotinasCalcParcela
             End If
 
             If intLin < VetPlanoIdx.ItemCount - 1 Then
-                dtmDataSeguinte = VetPlanoIdx.Item(intLin + 1).Data_pidx_0
+                dtmDataSeguinte = VetPlanoIdx.Item(intLin + 1).Data_pidx
 
                 ' A receipt before this row's start returns 0 without recursing, so no later row
                 ' of the plan is evaluated either.

@@ -40,7 +40,7 @@ Public Class RotinasMath
     ''' Counts days with every month worth 30. lngTotMes accumulates: its value on entry is added to
     ''' the result and it holds the total on return, so pass 0 for a plain count.
     ''' </summary>
-    Public Function Dias360(dtmDt1 As Date, dtmDt2 As Date, ByRef lngTotMes As Integer) As Integer
+    Public Function Dias360(dtmDt1 As Date, dtmDt2 As Date, Optional ByRef lngTotMes As Integer = 0) As Integer
         Dias360 = 0
 
         Try

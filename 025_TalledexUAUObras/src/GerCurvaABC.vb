@@ -339,7 +339,7 @@ Public Class GerCurvaABC
             'Commands
             insert_commands.AddRange(MetodosGerais.BuildInsertCommands(table, "ItensCurvaABC"))
 
-            For Each sql In insert_commands
+            For Each sql As String In insert_commands
                 cmd.AdicionarComando(sql)
             Next
 

@@ -148,7 +148,7 @@ Partial Public Class GerGestaoOrcamento
                             If Not {5, 8, 11}.Contains(item.IndiceCurva) Then
                                 ' Every other curve becomes a running total, adding this
                                 ' amount to UltimoValor of the same type.
-                                _listGestaoOrcamento.Item(linha).SetValor(valorItem.Chave, _listGestaoOrcamento.Item(linha).UltimoValor(valorItem.Tipo) + valorItem.Montante)
+                                _listGestaoOrcamento.Item(linha).SetValor(valorItem.Chave, _listGestaoOrcamento.Item(linha).UltimoValor(valorItem.Tipo) + valorItem.Valor)
                             Else
                                 valorMes = 0
 
@@ -162,12 +162,12 @@ Partial Public Class GerGestaoOrcamento
                                         ' needs an ACUMULADO row for both curves with a value
                                         ' under that key, or Find returns Nothing and the
                                         ' access throws.
-                                        valorMes = ((_listGestaoOrcamento.Find(Function(x) x.Descricao = ACUMULADO And x.IndiceCurva = 1).Valores.Find(Function(f) f.Chave = valorItem.Chave).Montante / _listGestaoOrcamento.Find(Function(x) x.Descricao = ACUMULADO And x.IndiceCurva = 0).Valores.Find(Function(f) f.Chave = valorItem.Chave).Montante) - 1) * 100
+                                        valorMes = ((_listGestaoOrcamento.Find(Function(x) x.Descricao = ACUMULADO And x.IndiceCurva = 1).Valores.Find(Function(f) f.Chave = valorItem.Chave).Valor / _listGestaoOrcamento.Find(Function(x) x.Descricao = ACUMULADO And x.IndiceCurva = 0).Valores.Find(Function(f) f.Chave = valorItem.Chave).Valor) - 1) * 100
                                     Case 8
-                                        valorMes = ((_listGestaoOrcamento.Find(Function(x) x.Descricao = ACUMULADO And x.IndiceCurva = 2).Valores.Find(Function(f) f.Chave = valorItem.Chave).Montante / _listGestaoOrcamento.Find(Function(x) x.Descricao = ACUMULADO And x.IndiceCurva = 0).Valores.Find(Function(f) f.Chave = valorItem.Chave).Montante) - 1) * 100
+                                        valorMes = ((_listGestaoOrcamento.Find(Function(x) x.Descricao = ACUMULADO And x.IndiceCurva = 2).Valores.Find(Function(f) f.Chave = valorItem.Chave).Valor / _listGestaoOrcamento.Find(Function(x) x.Descricao = ACUMULADO And x.IndiceCurva = 0).Valores.Find(Function(f) f.Chave = valorItem.Chave).Valor) - 1) * 100
 
                                     Case 11
-                                        valorMes = ((_listGestaoOrcamento.Find(Function(x) x.Descricao = ACUMULADO And x.IndiceCurva = 2).Valores.Find(Function(f) f.Chave = valorItem.Chave).Montante / _listGestaoOrcamento.Find(Function(x) x.Descricao = ACUMULADO And x.IndiceCurva = 1).Valores.Find(Function(f) f.Chave = valorItem.Chave).Montante) - 1) * 100
+                                        valorMes = ((_listGestaoOrcamento.Find(Function(x) x.Descricao = ACUMULADO And x.IndiceCurva = 2).Valores.Find(Function(f) f.Chave = valorItem.Chave).Valor / _listGestaoOrcamento.Find(Function(x) x.Descricao = ACUMULADO And x.IndiceCurva = 1).Valores.Find(Function(f) f.Chave = valorItem.Chave).Valor) - 1) * 100
 
                                 End Select
 

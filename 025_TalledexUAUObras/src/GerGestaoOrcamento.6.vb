@@ -23,7 +23,7 @@ Partial Public Class GerGestaoOrcamento
                 For Each mes In _mesesGestaoOrcamento
                     ' The base data is matched on item, service and month only. Description does
                     ' not take part in this lookup.
-                    index = listDadosBaseGestaoOrcamentoGrouped.FindIndex(Function(x) x.Item = itemOrca AndAlso x.Servico = servicoOrca AndAlso x.DataBase = mes)
+                    index = listDadosBaseGestaoOrcamentoGrouped.FindIndex(Function(x) x.Item = itemOrca AndAlso x.Servico = servicoOrca AndAlso x.Periodo = mes)
                     Dim vlr As String = "Q" & mes.ToString("dd/MM/yyyy")
                     Dim campo As String = "C" & mes.ToString("dd/MM/yyyy")
 

@@ -14,7 +14,10 @@ Imports Talledex.UAU.Obras.Eventos
 
 Partial Public Class MedicaoContrato
 
+    ' iterator stands once, in MedicaoContrato.vb.
+#If False Then
     Dim iterator As Integer
+#End If
 
     ''' <summary>
     ''' Returns one contract's measured amount. With consideraParametro the caller's valorMedido

@@ -4,6 +4,33 @@
 ''' </summary>
 Public Class ModeloVendaPlanej
 
+    ''' <summary>
+    ''' Takes one row of the sale model's parcels (VendaPlanejParametro) in column order; an empty
+    ''' second rate date or percentage reads as Date.MinValue or 0.
+    ''' </summary>
+    Public Sub New(numVpp As Integer, numParcela As Integer, tipo As String, dataInicio As Date,
+                   dataInicioPrimTaxJuros As Date, dataReajuste As Date, fixarDataInicio As Integer,
+                   porcentagemTipoParc As Double, frequencia As String, possuiCorrecao As Byte,
+                   porcPrimTaxaJuros As Double, amortizacao As Byte, idxReajuste As String,
+                   dtJurosComJuros As Byte, dataSegundaTaxJuros As Date?, porcSegTaxaJuros As Double?)
+        _numVpp = numVpp
+        _numParcela = numParcela
+        _tipo = tipo
+        _dataInicio = dataInicio
+        _dataInicioPrimTaxJuros = dataInicioPrimTaxJuros
+        _dataReajuste = dataReajuste
+        _fixarDataInicio = CByte(fixarDataInicio)
+        _porcentagemTipoParc = porcentagemTipoParc
+        _frequencia = frequencia
+        _possuiCorrecao = possuiCorrecao
+        _porcPrimTaxaJuros = porcPrimTaxaJuros
+        _amortizacao = amortizacao
+        _idxReajuste = idxReajuste
+        _dtJurosComJuros = dtJurosComJuros
+        _dataSegundaTaxJuros = dataSegundaTaxJuros.GetValueOrDefault()
+        _porcSegTaxaJuros = porcSegTaxaJuros.GetValueOrDefault()
+    End Sub
+
     Private _numVpp As Integer
     Public Property numVpp() As Integer
         Get

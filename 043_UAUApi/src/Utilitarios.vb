@@ -15,6 +15,7 @@ Public Module Utilitarios
     ''' Answers 200 with the DataSet as JSON, each table with its columns and their types, as
     ''' JsonConvertCustom writes it (the client reads it back with DeserializeDataSet).
     ''' </summary>
+    <System.Runtime.CompilerServices.Extension>
     Public Function RetornaDataSetJson(ds As DataSet) As IHttpActionResult
         Return RespostaJson(JsonConvertCustom.SerializeDataSet(ds))
     End Function
@@ -33,20 +34,20 @@ Public Module Utilitarios
     End Function
 
     ''' <summary>
-    ''' Makes a T with the values of the properties of origem that have the same name (in any
+    ''' Makes a T with the values of the properties of dados that have the same name (in any
     ''' case); the names in ignorar are left at T's defaults.
     ''' </summary>
-    Public Function ConvertModelOrInfo(Of T)(origem As Object, Optional ignorar As String() = Nothing) As T
-        If origem Is Nothing Then Return Nothing
+    Public Function ConvertModelOrInfo(Of T)(dados As Object, ParamArray ignorar As String()) As T
+        If dados Is Nothing Then Return Nothing
         Dim serializador = JsonSerializer.Create(ConfiguracaoCopia())
-        Dim dados = JToken.FromObject(origem, serializador)
-        If ignorar IsNot Nothing AndAlso TypeOf dados Is JObject Then
+        Dim valores = JToken.FromObject(dados, serializador)
+        If ignorar IsNot Nothing AndAlso TypeOf valores Is JObject Then
             For Each nome In ignorar
-                Dim prop = CType(dados, JObject).Property(nome, StringComparison.OrdinalIgnoreCase)
+                Dim prop = CType(valores, JObject).Property(nome, StringComparison.OrdinalIgnoreCase)
                 If prop IsNot Nothing Then prop.Remove()
             Next
         End If
-        Return dados.ToObject(Of T)(serializador)
+        Return valores.ToObject(Of T)(serializador)
     End Function
 
     ''' <summary>
@@ -166,6 +167,17 @@ Public Module Utilitarios
         arquivo.CaminhoPadrao = anexo.CaminhoPadrao
         arquivo.Origem = If(anexo.Origem = 0, 99, anexo.Origem)
         Return arquivo
+    End Function
+
+    ''' <summary>
+    ''' True when the row is missing, has no column of that name, or holds Nothing, DBNull or the
+    ''' given empty value (compared as text) in it.
+    ''' </summary>
+    Public Function IsNullOrEmptyObject(valorVazio As Object, linha As DataRow, coluna As String) As Boolean
+        If linha Is Nothing OrElse linha.Table Is Nothing OrElse Not linha.Table.Columns.Contains(coluna) Then Return True
+        Dim valor = linha(coluna)
+        If valor Is Nothing OrElse IsDBNull(valor) Then Return True
+        Return valorVazio IsNot Nothing AndAlso String.Equals(valor.ToString(), valorVazio.ToString())
     End Function
 
 End Module

@@ -36,7 +36,7 @@ Public Class GerApuracaoIRPJCSLLReal
     ''' into the permanent tables here; Gravar copies from the temporary tables later. Monthly mode
     ''' is cumulative from January to MesFinal. Quarterly mode covers MesInicial to MesFinal.
     ''' </summary>
-    Public Function CalcularIRPJCSLLLucroReal(ByVal tipoApuracao As Fiscal.TipoApuracao, ByVal TabApuracaoValor As String, ByVal TabApuracaoEmpObra As String, ByVal EmpresaEscrituracao As Integer, _
+    Public Function CalcularIRPJCSLLLucroReal(ByVal tipoApuracao As TipoApuracao, ByVal TabApuracaoValor As String, ByVal TabApuracaoEmpObra As String, ByVal EmpresaEscrituracao As Integer, _
             ByVal codigoConfiguracao As Integer, ByVal ano As Integer, ByVal MesInicial As Integer, ByVal MesFinal As Integer, ByVal trimestre As Integer) As ApuracaoIRPJCSLLRealInfo
 
         Dim sqlLanc As New StringBuilder
@@ -82,7 +82,7 @@ Public Class GerApuracaoIRPJCSLLReal
 
                 ' Monthly amounts always start in January, so each month holds the year-to-date
                 ' result.
-                If (TipoApuracao = Fiscal.TipoApuracao.Mensal) Then
+                If (TipoApuracao = UAU.Fiscal.TipoApuracao.Mensal) Then
                     rsDados = BuscarLancamentosApuracao(configSPEDPisCofinsApuracaoLR.CodigoDemResultadoDRE_cspca, 0, CStr(infoApuracaoEmpObra.Empresa_aicreo), _
                                                        infoApuracaoEmpObra.Obra_aicreo, ano, 1, MesFinal)
                 Else
@@ -129,7 +129,7 @@ Public Class GerApuracaoIRPJCSLLReal
                 infoApuracaoValor.ValResultado_aicrv = Convert.ToDouble(lsApuracaoEmpObra.Where(Function(y) y.Empresa_aicreo = configSPEDPisCofinsDemResultado.DefaultView.Fields("Empresa").Value).Sum(Function(x) x.ResultadoPorObra))
 
                 ' Busca Lançamentos Fiscais para o IRPJ - Adição de IRPJ
-                If (TipoApuracao = Fiscal.TipoApuracao.Mensal) Then
+                If (TipoApuracao = UAU.Fiscal.TipoApuracao.Mensal) Then
                     ' An empty project argument makes the query sum all projects of the company.
                     rsLancamentos = BuscarLancamentosApuracao(configSPEDPisCofinsApuracaoLR.CodigoDemAdicoesIRPJ_cspca, configSPEDPisCofinsApuracaoLR.ParteDemAdicoesIRPJ_cspca, configSPEDPisCofinsDemResultado.DefaultView.Fields("Empresa").Value, _
                                                                 "", ano, 1, MesFinal)
@@ -144,7 +144,7 @@ Public Class GerApuracaoIRPJCSLLReal
                 End If
 
                 ' Busca Lançamentos Fiscais para o IRPJ - Exclusão de IRPJ
-                If (TipoApuracao = Fiscal.TipoApuracao.Mensal) Then
+                If (TipoApuracao = UAU.Fiscal.TipoApuracao.Mensal) Then
                     rsLancamentos = BuscarLancamentosApuracao(configSPEDPisCofinsApuracaoLR.CodigoDemExclusoesIRPJ_cspca, configSPEDPisCofinsApuracaoLR.ParteDemExclusoesIRPJ_cspca, configSPEDPisCofinsDemResultado.DefaultView.Fields("Empresa").Value, _
                                                                 "", ano, 1, MesFinal)
 
@@ -158,7 +158,7 @@ Public Class GerApuracaoIRPJCSLLReal
                 End If
 
                 ' Busca Lançamentos Fiscais para o CSLL - Adição de CSLL
-                If (TipoApuracao = Fiscal.TipoApuracao.Mensal) Then
+                If (TipoApuracao = UAU.Fiscal.TipoApuracao.Mensal) Then
                     rsLancamentos = BuscarLancamentosApuracao(configSPEDPisCofinsApuracaoLR.CodigoDemAdicoesCSLL_cspca, configSPEDPisCofinsApuracaoLR.ParteDemAdicoesCSLL_cspca, configSPEDPisCofinsDemResultado.DefaultView.Fields("Empresa").Value, _
                                                                 "", ano, 1, MesFinal)
                 Else
@@ -170,7 +170,7 @@ Public Class GerApuracaoIRPJCSLLReal
                 End If
 
                 ' Busca Lançamentos Fiscais para o CSLL - Exclusão de CSLL
-                If (TipoApuracao = Fiscal.TipoApuracao.Mensal) Then
+                If (TipoApuracao = UAU.Fiscal.TipoApuracao.Mensal) Then
                     rsLancamentos = BuscarLancamentosApuracao(configSPEDPisCofinsApuracaoLR.CodigoDemExclusoesCSLL_cspca, configSPEDPisCofinsApuracaoLR.ParteDemExclusoesCSLL_cspca, configSPEDPisCofinsDemResultado.DefaultView.Fields("Empresa").Value, _
                                                                "", ano, 1, MesFinal)
                 Else
@@ -182,7 +182,7 @@ Public Class GerApuracaoIRPJCSLLReal
                 End If
 
                 ' Busca Lançamentos Fiscais para o IRPJ - Credito de IRRF
-                If (TipoApuracao = Fiscal.TipoApuracao.Mensal) Then
+                If (TipoApuracao = UAU.Fiscal.TipoApuracao.Mensal) Then
                     rsLancamentos = BuscarLancamentosApuracao(configSPEDPisCofinsApuracaoLR.CodigoDemCreditoIRRF_cspca, configSPEDPisCofinsApuracaoLR.ParteDemCreditoIRRF_cspca, configSPEDPisCofinsDemResultado.DefaultView.Fields("Empresa").Value, _
                                                                "", ano, 1, MesFinal)
                 Else
@@ -194,7 +194,7 @@ Public Class GerApuracaoIRPJCSLLReal
                 End If
 
                 ' Busca Lançamentos Fiscais para o CSLL - Credito de CSLL
-                If (TipoApuracao = Fiscal.TipoApuracao.Mensal) Then
+                If (TipoApuracao = UAU.Fiscal.TipoApuracao.Mensal) Then
                     rsLancamentos = BuscarLancamentosApuracao(configSPEDPisCofinsApuracaoLR.CodigoDemCreditoCSLL_cspca, configSPEDPisCofinsApuracaoLR.ParteDemCreditoCSLL_cspca, configSPEDPisCofinsDemResultado.DefaultView.Fields("Empresa").Value, _
                                                                "", ano, 1, MesFinal)
                 Else
@@ -278,7 +278,7 @@ Public Class GerApuracaoIRPJCSLLReal
             If infoIRPJCSLLLR.ValTotBaseCSLL_aicr > 0 Then
                 infoIRPJCSLLLR.ValCSLL_aicr = infoIRPJCSLLLR.ValTotBaseCSLL_aicr * (ClsEmpCst.PorcAliqCSLL_cspc / 100)
             End If
-            If (TipoApuracao = Fiscal.TipoApuracao.Mensal) Then
+            If (TipoApuracao = UAU.Fiscal.TipoApuracao.Mensal) Then
                 ' In monthly mode the threshold for the additional IRPJ is the annual limit
                 ' prorated by MesInicial. For example, a configured limit of 240000 at month 3
                 ' gives 60000. A base of 100000 then has an excess of 40000, which is taxed at
@@ -287,7 +287,7 @@ Public Class GerApuracaoIRPJCSLLReal
                 If infoIRPJCSLLLR.ValTotBaseIRPJ_aicr > vlLimiteAdicionalIRPJ Then
                     infoIRPJCSLLLR.ValAdicIRPJ_aicr = (infoIRPJCSLLLR.ValTotBaseIRPJ_aicr - vlLimiteAdicionalIRPJ) * (ClsEmpCst.PorcAliqAdicIRPJ_cspc / 100)
                 End If
-            ElseIf (TipoApuracao = Fiscal.TipoApuracao.Trimestral) Then
+            ElseIf (TipoApuracao = UAU.Fiscal.TipoApuracao.Trimestral) Then
                 ' In quarterly mode the threshold is a quarter of the annual limit, the same for
                 ' every quarter. For example, 240000 gives 60000.
                 vlLimiteAdicionalIRPJ = (ClsEmpCst.DefaultView.Fields("ValLimiteAdicIRPJ_cspc").Value / 4)
@@ -307,7 +307,7 @@ Public Class GerApuracaoIRPJCSLLReal
             End If
 
             'Seção 4 - Valor do IRPJ a pagar
-            If (TipoApuracao = Fiscal.TipoApuracao.Mensal) Then
+            If (TipoApuracao = UAU.Fiscal.TipoApuracao.Mensal) Then
                 ' Monthly amounts are year-to-date, so January pays the full net amount. Later
                 ' months pay only the growth over what was already payable in months 1 to
                 ' MesInicial-1. For example, a cumulative net of 30000 against 22000 already due
@@ -324,13 +324,13 @@ Public Class GerApuracaoIRPJCSLLReal
                         infoIRPJCSLLLR.ValCSLLpagar_aicr = infoIRPJCSLLLR.ValCSLLliquido_aicr - clsApuracaoReal.DefaultView.Fields("ValCSLLpagar_aicr").Value
                     End If
                 End If
-            ElseIf (TipoApuracao = Fiscal.TipoApuracao.Trimestral) Then
+            ElseIf (TipoApuracao = UAU.Fiscal.TipoApuracao.Trimestral) Then
                 infoIRPJCSLLLR.ValIRPJpagar_aicr = infoIRPJCSLLLR.ValIRPJliquido_aicr
                 infoIRPJCSLLLR.ValCSLLpagar_aicr = infoIRPJCSLLLR.ValCSLLliquido_aicr
             End If
 
             'Seção 5 - Valor do IRPJ a pagar no próximo exercicio
-            If (TipoApuracao = Fiscal.TipoApuracao.Mensal) Then
+            If (TipoApuracao = UAU.Fiscal.TipoApuracao.Mensal) Then
                 ' December squares the year: if the amounts payable so far, plus this month's,
                 ' exceed the year's cumulative net tax, the excess becomes a credit for the next
                 ' year. For example, 25000 paid against a net of 21000 gives a credit of 4000.
@@ -347,13 +347,13 @@ Public Class GerApuracaoIRPJCSLLReal
                         infoIRPJCSLLLR.ValCreditoCSLLProxExercicio_aicrv = 0
                     End If
                 End If
-            ElseIf (TipoApuracao = Fiscal.TipoApuracao.Trimestral) Then
+            ElseIf (TipoApuracao = UAU.Fiscal.TipoApuracao.Trimestral) Then
                 infoIRPJCSLLLR.ValCreditoIRRFProxExercicio_aicrv = 0
                 infoIRPJCSLLLR.ValCreditoCSLLProxExercicio_aicrv = 0
             End If
 
             'Seção 6 - Valor do Prejuizo Acumulado
-            If (TipoApuracao = Fiscal.TipoApuracao.Mensal) Then
+            If (TipoApuracao = UAU.Fiscal.TipoApuracao.Mensal) Then
                 ' December closes the loss balance. The larger of the amounts used for IRPJ and
                 ' CSLL is subtracted from the prior loss. A negative base, whichever of the two
                 ' bases is smaller, adds its loss back. For example, a prior loss of 50000 with a
@@ -377,7 +377,7 @@ Public Class GerApuracaoIRPJCSLLReal
                     ' it is only reduced in December.
                     infoIRPJCSLLLR.ValTotPrejuizoFiscalAnterior_aicr = CDbl(vlPrejuizoAnterior)
                 End If
-            ElseIf (TipoApuracao = Fiscal.TipoApuracao.Trimestral) Then
+            ElseIf (TipoApuracao = UAU.Fiscal.TipoApuracao.Trimestral) Then
                 ' The fourth quarter closes the year. The larger of the IRPJ and CSLL losses used
                 ' in quarters 1 to 3 is subtracted from the prior balance, and any negative base
                 ' of this quarter is added as a new loss. For example, 40000 prior, 12000 used,

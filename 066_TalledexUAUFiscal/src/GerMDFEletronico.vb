@@ -794,7 +794,7 @@ Public Class GerMDFEletronico
     ''' NULL when the DTO column itself is null. Columns assigned without a check are copied as they
     ''' are.
     ''' </summary>
-    Public Sub TraduzirDTOManifestoEletronico(ByRef ManifestoElet As MDFEletronico, DtoManifesto As Fiscal.DTOManifestoEletronico)
+    Public Sub TraduzirDTOManifestoEletronico(ByRef ManifestoElet As MDFEletronico, DtoManifesto As DTOManifestoEletronico)
         Try
             'Campos obrigatórios de preenchimento 
             ManifestoElet.xu.Empresa_me = DtoManifesto.infoManifestoEletronico.Empresa_me

@@ -235,14 +235,14 @@ Partial Public Class GerNotaFiscal
             Throw
         End Try
     End Function
-    Public Function GravarDados(ByVal DTONotaFiscalSaida As DTONotaFiscalSaida, ByVal NovoRegistro As Boolean, ByVal UsuarioLogado As String, ByVal TipoNota As UAU.TiposModelosNotasFiscais) As ResultadoExecucao
+    Public Function GravarDados(ByVal DTONotaFiscalSaida As DTONotaFiscalSaida, ByVal NovoRegistro As Boolean, ByVal UsuarioLogado As String, ByVal TipoNota As TiposModelosNotasFiscais) As ResultadoExecucao
         Dim objNotaFiscal As New NotaFiscalSaida
         Dim objItemProduto As New ItensNotasFiscaisProduto
         Dim objItemServico As New ItensNotaFiscalServico
         Dim objNFEndereco As New NotaFiscalEnd
-        Dim objOutraInf As New Fiscal.ClassesDeNegocio.NFSaida.NotasFiscaisOutrasInfo
-        Dim objReferenciadaSaida As New Fiscal.ClassesDeNegocio.NFSaida.NotaFiscalReferenciadaSaida
-        Dim objAutorizaXML As New Fiscal.ClassesDeNegocio.NFSaida.NotaFiscalAutorizacaoXMLSaida
+        Dim objOutraInf As New UAU.Fiscal.ClassesDeNegocio.NFSaida.NotasFiscaisOutrasInfo
+        Dim objReferenciadaSaida As New UAU.Fiscal.ClassesDeNegocio.NFSaida.NotaFiscalReferenciadaSaida
+        Dim objAutorizaXML As New UAU.Fiscal.ClassesDeNegocio.NFSaida.NotaFiscalAutorizacaoXMLSaida
         Dim ObjControle As New UAU.Comp.GerNumControl
         Dim objResultado As New Comp.ResultadoExecucao
         Dim objNotas As New NotasFiscais

@@ -22,7 +22,7 @@ Partial Public Class GerNotaFiscal
    ''' code configuration. totNaoCalc is the total of items flagged as not calculated; every base
    ''' subtracts it. Nothing is changed when the customer lookup finds no row.
    ''' </summary>
-   Public Sub PreencheDTOConfiguracaoServicoFiscal(ByRef DTONFSaida As Talledex.UAU.Repositorio.DTONotaFiscalSaida, ByVal totNaoCalc As Double)
+   Public Sub PreencheDTOConfiguracaoServicoFiscal(ByRef DTONFSaida As DTONotaFiscalSaida, ByVal totNaoCalc As Double)
       Dim codServico As New GerCodigoServicos
       Dim Rst As New UAUADODB.Recordset
       Dim repoEmp As New GerEmpresas
@@ -580,7 +580,7 @@ Partial Public Class GerNotaFiscal
    ''' totNaoCalc. For example, items of 1000 and 200, with the 200 not calculated, give totServico
    ''' 1200 and totNaoCalc 200.
    ''' </summary>
-   Public Sub CalcularValoresTotais(ByRef DTONFSaida As Talledex.UAU.Repositorio.DTONotaFiscalSaida, _
+   Public Sub CalcularValoresTotais(ByRef DTONFSaida As DTONotaFiscalSaida, _
                                     ByRef totServico As Double, ByRef valBasePis As Double, _
                                     ByRef valPis As Double, ByRef valBaseCofins As Double, _
                                     ByRef valCofins As Double, ByRef totNaoCalc As Double)

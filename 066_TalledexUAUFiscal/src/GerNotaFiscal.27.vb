@@ -9,7 +9,7 @@ Imports Talledex.UAU.Fiscal.ClassesDeNegocio
 Imports Talledex.UAU.Comp
 
 Partial Public Class GerNotaFiscal
-    Inherits GerNotaFiscal.[_GerNotaFiscal]
+    Inherits Object
     Implements IDisposable
 
     ''' <summary>

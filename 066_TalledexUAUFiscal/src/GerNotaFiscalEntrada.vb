@@ -22,7 +22,7 @@ Partial Public Class GerNotaFiscalEntrada
 #Region " Métodos de Consulta "
 
     Public Function BuscarDadosNotaFiscalEntTransporte(ByVal CodigoEmpresa As Integer, ByVal NumeroNF As Integer) As NotasFiscaisEntTransporte
-        Dim NotasFiscaisEntTransporte As New Fiscal.ClassesDeNegocio.NFEntrada.NotaFiscalEntTransporte
+        Dim NotasFiscaisEntTransporte As New UAU.Fiscal.ClassesDeNegocio.NFEntrada.NotaFiscalEntTransporte
 
         ' Each query in this class delegates to a business object. Throw rethrows the
         ' exception with its original stack trace and adds nothing else.
@@ -34,7 +34,7 @@ Partial Public Class GerNotaFiscalEntrada
     End Function
 
     Public Function BuscarDadosNotaFiscalEntStatus(ByVal CodigoEmpresa As Integer, ByVal NumeroNF As Integer) As NotasFiscaisEntStatus
-        Dim NotasFiscaisEntStatus As New Fiscal.ClassesDeNegocio.NFEntrada.NotaFiscalEntStatus
+        Dim NotasFiscaisEntStatus As New UAU.Fiscal.ClassesDeNegocio.NFEntrada.NotaFiscalEntStatus
 
         Try
             Return NotasFiscaisEntStatus.Consultar(CodigoEmpresa, NumeroNF)
@@ -44,7 +44,7 @@ Partial Public Class GerNotaFiscalEntrada
     End Function
 
     Public Function BuscarItensNotaFiscalEntProduto(ByVal CodigoEmpresa As Integer, ByVal NumeroNF As Integer) As Recordset
-        Dim ItensNotasFiscaisEntProduto As New Fiscal.ClassesDeNegocio.NFEntrada.ItensNotasFiscaisEntProduto
+        Dim ItensNotasFiscaisEntProduto As New UAU.Fiscal.ClassesDeNegocio.NFEntrada.ItensNotasFiscaisEntProduto
 
         Try
             Return ItensNotasFiscaisEntProduto.BuscarItensNotaFiscalEntProduto(CodigoEmpresa, NumeroNF)
@@ -115,7 +115,7 @@ Partial Public Class GerNotaFiscalEntrada
     End Function
 
     Public Function BuscarNotaFiscalEntTotalProduto(ByVal CodigoEmpresa As Integer, ByVal NumeroNF As Integer) As Recordset
-        Dim NotaFiscalTotalProduto As New Fiscal.ClassesDeNegocio.NFEntrada.NotaFiscalEntTotalProdutos
+        Dim NotaFiscalTotalProduto As New UAU.Fiscal.ClassesDeNegocio.NFEntrada.NotaFiscalEntTotalProdutos
 
         Try
             Return NotaFiscalTotalProduto.BuscarNotaFiscalEntTotalProduto(CodigoEmpresa, NumeroNF)
@@ -137,7 +137,7 @@ Partial Public Class GerNotaFiscalEntrada
     End Function
 
     Public Function BuscarItensNotaFiscalEntServico(ByVal CodigoEmpresa As Integer, ByVal NumeroNF As Integer) As Recordset
-        Dim ItensNotasFiscaisEntServico As New Fiscal.ClassesDeNegocio.NFEntrada.ItensNotasFiscaisEntServico
+        Dim ItensNotasFiscaisEntServico As New UAU.Fiscal.ClassesDeNegocio.NFEntrada.ItensNotasFiscaisEntServico
 
         Try
             Return ItensNotasFiscaisEntServico.BuscarItensNotaFiscalEntServico(CodigoEmpresa, NumeroNF)
@@ -147,7 +147,7 @@ Partial Public Class GerNotaFiscalEntrada
     End Function
 
     Public Function BuscarNotaFiscalEntTotalServico(ByVal CodigoEmpresa As Integer, ByVal NumeroNF As Integer) As Recordset
-        Dim NotaFiscalTotalServico As New Fiscal.ClassesDeNegocio.NFEntrada.NotaFiscalEntTotalServicos
+        Dim NotaFiscalTotalServico As New UAU.Fiscal.ClassesDeNegocio.NFEntrada.NotaFiscalEntTotalServicos
 
         Try
             Return NotaFiscalTotalServico.BuscarNotaFiscalEntTotalServico(CodigoEmpresa, NumeroNF)
@@ -157,7 +157,7 @@ Partial Public Class GerNotaFiscalEntrada
     End Function
 
     Public Function BuscarDadosNovoItemNotaFiscalEnt(ByVal CodigoEmpresa As Integer, ByVal codigoProduto As String, ByVal tipoConsulta As Integer) As Recordset
-        Dim NF As New Fiscal.ClassesDeNegocio.NFEntrada.NotaFiscalEnt
+        Dim NF As New UAU.Fiscal.ClassesDeNegocio.NFEntrada.NotaFiscalEnt
         Try
             Return NF.BuscarDadosNovoItemNFEnt(CodigoEmpresa, codigoProduto, tipoConsulta)
         Catch ex As Exception
@@ -183,7 +183,7 @@ Partial Public Class GerNotaFiscalEntrada
     End Function
 
     Public Function BuscarMatrizFiliaisNF(ByVal CodigoEmpresa As Integer) As Recordset
-        Dim NotaFiscal As New Fiscal.ClassesDeNegocio.NFEntrada.NotaFiscalEnt
+        Dim NotaFiscal As New UAU.Fiscal.ClassesDeNegocio.NFEntrada.NotaFiscalEnt
         Try
             Return NotaFiscal.BuscarMatrizFiliaisNF(CodigoEmpresa)
         Catch ex As Exception
@@ -195,7 +195,7 @@ Partial Public Class GerNotaFiscalEntrada
 #Region " Métodos de Manipulação "
 
     Public Function ExcluirDados(ByVal CodigoEmpresa As Integer, ByVal NumeroNFE As Integer) As ResultadoExecucao
-        Dim NotaFiscalEntrada As New Fiscal.ClassesDeNegocio.NFEntrada.NotaFiscalEnt
+        Dim NotaFiscalEntrada As New UAU.Fiscal.ClassesDeNegocio.NFEntrada.NotaFiscalEnt
         Dim NotasFiscaisEnt As New NotasFiscaisEnt
         Dim objResultado As New ResultadoExecucao
 
@@ -224,12 +224,12 @@ Partial Public Class GerNotaFiscalEntrada
 
     End Function
     Public Function GravarDados(DTONotaFiscalEntrada As DTONotaFiscalEntrada, ByVal NovoRegistro As Boolean, ByVal ValidaNF As Boolean, ByVal UsuarioLogado As String) As ResultadoExecucao
-        Dim NotaFiscalEntrada As New Fiscal.ClassesDeNegocio.NFEntrada.NotaFiscalEnt
-        Dim NFItemProduto As New Fiscal.ClassesDeNegocio.NFEntrada.ItensNotasFiscaisEntProduto
-        Dim NFItensServico As New Fiscal.ClassesDeNegocio.NFEntrada.ItensNotasFiscaisEntServico
-        Dim NFEntEnderecos As New Fiscal.ClassesDeNegocio.NFEntrada.NotaFiscalEntEndereco
-        Dim obsLancFiscal As New Fiscal.ClassesDeNegocio.NFEntrada.NotaFiscalEntObsLanc
-        Dim obrigacoes As New Fiscal.ClassesDeNegocio.NFEntrada.NotaFiscalEntOutrasObrigacoes
+        Dim NotaFiscalEntrada As New UAU.Fiscal.ClassesDeNegocio.NFEntrada.NotaFiscalEnt
+        Dim NFItemProduto As New UAU.Fiscal.ClassesDeNegocio.NFEntrada.ItensNotasFiscaisEntProduto
+        Dim NFItensServico As New UAU.Fiscal.ClassesDeNegocio.NFEntrada.ItensNotasFiscaisEntServico
+        Dim NFEntEnderecos As New UAU.Fiscal.ClassesDeNegocio.NFEntrada.NotaFiscalEntEndereco
+        Dim obsLancFiscal As New UAU.Fiscal.ClassesDeNegocio.NFEntrada.NotaFiscalEntObsLanc
+        Dim obrigacoes As New UAU.Fiscal.ClassesDeNegocio.NFEntrada.NotaFiscalEntOutrasObrigacoes
         Dim NumControl As New GerNumControl
         Dim resultadoGravacao As New ResultadoExecucao
         Dim NotasFiscaisEnt As New NotasFiscaisEnt
@@ -329,10 +329,10 @@ Partial Public Class GerNotaFiscalEntrada
         End Try
     End Function
 
-    Private Sub TraduzirDTOObsLancFiscal(ByVal DTONotaFiscalEntrada As DTONotaFiscalEntrada, ByVal NotaFiscalEntrada As Fiscal.ClassesDeNegocio.NFEntrada.NotaFiscalEnt)
+    Private Sub TraduzirDTOObsLancFiscal(ByVal DTONotaFiscalEntrada As DTONotaFiscalEntrada, ByVal NotaFiscalEntrada As UAU.Fiscal.ClassesDeNegocio.NFEntrada.NotaFiscalEnt)
         Dim numNF = NotaFiscalEntrada.xv.Num_nfe
         For Each item In DTONotaFiscalEntrada.ListaObsLanc
-            Dim obs = New Fiscal.ClassesDeNegocio.NFEntrada.NotaFiscalEntObsLanc
+            Dim obs = New UAU.Fiscal.ClassesDeNegocio.NFEntrada.NotaFiscalEntObsLanc
             obs.Empresa_nfeol = item.Empresa_nfeol
             ' Notes take the invoice number from the header, not from the DTO, so they follow
             ' a newly generated number. Company and note sequence are copied as given.
@@ -342,7 +342,7 @@ Partial Public Class GerNotaFiscalEntrada
             obs.DescrCompl_nfeol = item.DescrCompl_nfeol
             NotaFiscalEntrada.AddObsLancNF(obs)
             For Each obrigacao In item.OutrasObrigacoes
-                Dim outra = New Fiscal.ClassesDeNegocio.NFEntrada.NotaFiscalEntOutrasObrigacoes
+                Dim outra = New UAU.Fiscal.ClassesDeNegocio.NFEntrada.NotaFiscalEntOutrasObrigacoes
                 outra.Empresa_nfeob = obrigacao.Empresa_nfeob
                 outra.NumNfeol_nfeob = obrigacao.NumNfeol_nfeob
                 ' Obligations also take the header's invoice number, while their link to the
@@ -361,7 +361,7 @@ Partial Public Class GerNotaFiscalEntrada
         Next
     End Sub
     Public Function ListarInsumos(ByVal TipoProduto As Byte) As Recordset
-        Dim NotaFiscalEntrada As New Fiscal.ClassesDeNegocio.NFEntrada.NotaFiscalEnt
+        Dim NotaFiscalEntrada As New UAU.Fiscal.ClassesDeNegocio.NFEntrada.NotaFiscalEnt
 
         Try
             Return NotaFiscalEntrada.ListarInsumos(TipoProduto)
@@ -371,7 +371,7 @@ Partial Public Class GerNotaFiscalEntrada
     End Function
 
     Public Function ListarModeloNF() As ModeloNF
-        Dim NF As New Fiscal.ClassesDeNegocio.NFEntrada.NotaFiscalEnt
+        Dim NF As New UAU.Fiscal.ClassesDeNegocio.NFEntrada.NotaFiscalEnt
 
         Try
             Return NF.ListarModeloNF()
@@ -381,7 +381,7 @@ Partial Public Class GerNotaFiscalEntrada
     End Function
 
     Public Function ListarModeloNFPorCodigoModelo(codigoModelo As Integer) As Integer
-        Dim NF As New Fiscal.ClassesDeNegocio.NFEntrada.NotaFiscalEnt
+        Dim NF As New UAU.Fiscal.ClassesDeNegocio.NFEntrada.NotaFiscalEnt
         Dim ModeloNF = New ModeloNF
         Try
             ModeloNF = NF.ListarModeloNFPorCodigo(codigoModelo)
@@ -394,7 +394,7 @@ Partial Public Class GerNotaFiscalEntrada
     End Function
 
     Public Function BuscarProcessosVinculados(ByVal CodigoEmpresa As Integer, ByVal NumeroNF As Integer) As Recordset
-        Dim NF As New Fiscal.ClassesDeNegocio.NFEntrada.NotaFiscalEnt
+        Dim NF As New UAU.Fiscal.ClassesDeNegocio.NFEntrada.NotaFiscalEnt
 
         Try
             Return NF.BuscarProcessosVinculados(CodigoEmpresa, NumeroNF, False, False)
@@ -404,7 +404,7 @@ Partial Public Class GerNotaFiscalEntrada
     End Function
 
     Public Function BuscarProcessosVinculadosSomentePrincipaisComParcelas(ByVal CodigoEmpresa As Integer, ByVal NumeroNF As Integer) As Recordset
-        Dim NF As New Fiscal.ClassesDeNegocio.NFEntrada.NotaFiscalEnt
+        Dim NF As New UAU.Fiscal.ClassesDeNegocio.NFEntrada.NotaFiscalEnt
 
         Try
             Return NF.BuscarProcessosVinculados(CodigoEmpresa, NumeroNF, True, False)
@@ -414,7 +414,7 @@ Partial Public Class GerNotaFiscalEntrada
     End Function
 
     Public Function BuscarProcessosVinculadosSomentePrincipaisSemParcelas(ByVal CodigoEmpresa As Integer, ByVal NumeroNF As Integer) As Recordset
-        Dim NF As New Fiscal.ClassesDeNegocio.NFEntrada.NotaFiscalEnt
+        Dim NF As New UAU.Fiscal.ClassesDeNegocio.NFEntrada.NotaFiscalEnt
 
         Try
             Return NF.BuscarProcessosVinculados(CodigoEmpresa, NumeroNF, True, True)
@@ -424,7 +424,7 @@ Partial Public Class GerNotaFiscalEntrada
     End Function
 
     Public Function BuscarVinculoCaixaDeObra(ByVal CodigoEmpresa As Integer, ByVal NumeroNF As Integer) As Recordset
-        Dim NotaFiscalEntrada As New Fiscal.ClassesDeNegocio.NFEntrada.NotaFiscalEnt
+        Dim NotaFiscalEntrada As New UAU.Fiscal.ClassesDeNegocio.NFEntrada.NotaFiscalEnt
 
         Try
             Return NotaFiscalEntrada.BuscarVinculoCaixaDeObra(CodigoEmpresa, NumeroNF)
@@ -434,7 +434,7 @@ Partial Public Class GerNotaFiscalEntrada
     End Function
 
     Public Function BuscarDadosGeraisNFEntrada(ByVal codigoEmpresa As Integer, ByVal codigoPessoa As Integer, ByVal numNFInformado As String, ByVal serieNF As String, ByVal especieNF As String, Optional ByVal numNF As Integer = 0, Optional ByVal NFEletronica As Byte = 0, Optional tipoNF As Byte = 0, Optional chaveNF As String = "", Optional EmissPropria As Boolean = False) As Recordset
-        Dim NotaFiscalEntrada As New Fiscal.ClassesDeNegocio.NFEntrada.NotaFiscalEnt
+        Dim NotaFiscalEntrada As New UAU.Fiscal.ClassesDeNegocio.NFEntrada.NotaFiscalEnt
 
         Try
             Return NotaFiscalEntrada.BuscarDadosGeraisNFEntrada(codigoEmpresa, codigoPessoa, numNFInformado, serieNF, especieNF, numNF, NFEletronica, tipoNF, chaveNF, EmissPropria)
@@ -444,7 +444,7 @@ Partial Public Class GerNotaFiscalEntrada
     End Function
 
     Public Function BuscarDadosGeraisNFEntradaPorNumNF(ByVal codigoEmpresa As Short, ByVal numNF As Integer) As Recordset
-        Dim NotaFiscalEntrada As New Fiscal.ClassesDeNegocio.NFEntrada.NotaFiscalEnt
+        Dim NotaFiscalEntrada As New UAU.Fiscal.ClassesDeNegocio.NFEntrada.NotaFiscalEnt
 
         Try
             Return NotaFiscalEntrada.BuscarDadosGeraisNFEntradaPorNumNF(codigoEmpresa, numNF)
@@ -454,7 +454,7 @@ Partial Public Class GerNotaFiscalEntrada
     End Function
 
     Public Function BuscarNotaFiscalEntObsLanc(ByVal CodigoEmpresa As Integer, ByVal NumeroNF As Integer) As Recordset
-        Dim obsLanc As New Fiscal.ClassesDeNegocio.NFEntrada.NotaFiscalEntObsLanc
+        Dim obsLanc As New UAU.Fiscal.ClassesDeNegocio.NFEntrada.NotaFiscalEntObsLanc
 
         Try
             Return obsLanc.Consultar(CodigoEmpresa, NumeroNF)

@@ -33,7 +33,7 @@ Public MustInherit Class _QualificacaoFornecedor
 		Public Function LoadAll() As Boolean
 	
 			' Loads every row, with no filter and no parameters.
-			Return MyBase.LoadFromSql("SELECT * FROM " + Me.QuerySource, Nothing, UAUADODB.CommandTypeEnum.enumCommandTypeText)
+			Return MyBase.LoadFromSql("SELECT * FROM " + Me.QuerySource, Nothing, UAUADODB.CommandTypeEnum.adCmdText)
 	
 		End Function	
 
@@ -61,7 +61,7 @@ Public MustInherit Class _QualificacaoFornecedor
 		' after that call, the statement sent would end in a bare "WHERE".
 		wherePrimaryKey = MyBase.GetWherePrimaryKey()
 		
-		Return MyBase.LoadFromSql(sql + wherePrimaryKey, parameters, UAUADODB.CommandTypeEnum.enumCommandTypeText)
+		Return MyBase.LoadFromSql(sql + wherePrimaryKey, parameters, UAUADODB.CommandTypeEnum.adCmdText)
 	
 	End Function
 
@@ -696,7 +696,7 @@ Public MustInherit Class _QualificacaoFornecedor
 		Dim Columns As StringBuilder = New StringBuilder()
 		Dim Values As StringBuilder = New StringBuilder()
 					
-		cmd.CommandType = UAUADODB.CommandTypeEnum.enumCommandTypeText
+		cmd.CommandType = UAUADODB.CommandTypeEnum.adCmdText
 		
 		'Cria parâmetros e campos
 		Me.CreateParameters(cmd)
@@ -730,7 +730,7 @@ Public MustInherit Class _QualificacaoFornecedor
 	
 		Dim cmd As UAUADODB.Command = New UAUADODB.CommandClass()
 	
-		cmd.CommandType = UAUADODB.CommandTypeEnum.enumCommandTypeText	
+		cmd.CommandType = UAUADODB.CommandTypeEnum.adCmdText	
 		
 		Me.CreateParameters(cmd)
 		' All twenty columns, including the key, are passed to GetSQLUpdate.
@@ -745,7 +745,7 @@ Public MustInherit Class _QualificacaoFornecedor
 		Dim cmdWhere As StringBuilder = New StringBuilder()
 		Dim cmd As UAUADODB.Command = New UAUADODB.CommandClass()
 	
-		cmd.CommandType = UAUADODB.CommandTypeEnum.enumCommandTypeText
+		cmd.CommandType = UAUADODB.CommandTypeEnum.adCmdText
 			
 		' The key parameters are appended in the same order as GetPrimaryKeyFields and
 		' LoadByPrimaryKey: CodPes_Quali, Emp_Quali, Num_Quali.

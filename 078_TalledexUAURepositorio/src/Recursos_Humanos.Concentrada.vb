@@ -437,10 +437,10 @@ Public Class ReceberRecebidaParcelas
                 Sql.AppendLine("    DataProrrogacao_Prc, NumCtp_Prc, DataCad_Prc, DataIniPeriodoAluguel_Prc, FechouVenda_prc, DataCadastro_prc, DataVisao_prc, ")
                 Sql.AppendLine("    ValorDescontoCondicional_PrcVenda, CapDescontoCondicional_Prc ")
                 Sql.AppendLine(")  ")
-                ' rowsaAfected receives the number of rows deleted by this pass. If a pass
+                ' vntRecordsAffected receives the number of rows deleted by this pass. If a pass
                 ' throws, this method does not move earlier batches back. The rows still in
                 ' the staging table are the ones a later call will move.
-                Me.ExecuteSql(Sql.ToString, rowsaAfected:=linhasAfetadas)
+                Me.ExecuteSql(Sql.ToString, vntRecordsAffected:=linhasAfetadas)
             End While
 
         Catch ex As Exception
@@ -461,7 +461,7 @@ Public Class ReceberRecebidaParcelas
             ' Doubling single quotes keeps a quote inside the literal instead of ending it.
             ' Example: Obra "A'1" is sent as 'A''1'.
             Sql.AppendFormat(" WHERE Empresa_prc = '{0}' AND Obra_Prc = '{1}' ", Replace(Empresa, "'", "''"), Replace(Obra, "'", "''"))
-            Me.ExecuteSql(Sql.ToString, rowsaAfected:=linhasAfetadas)
+            Me.ExecuteSql(Sql.ToString, vntRecordsAffected:=linhasAfetadas)
 
         Catch ex As Exception
             Throw

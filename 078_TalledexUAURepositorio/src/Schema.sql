@@ -1171,6 +1171,19 @@ CREATE TABLE [AprovEmpDepartamento] (
     [Num_ApEmpDep] INT,
     PRIMARY KEY ([CodDep_ApEmpDep], [Num_ApEmpDep])
 );
+CREATE TABLE [AprovEmpresa] (
+    [Empresa_ApEmp] SMALLINT,
+    [Tipo_ApEmp] TINYINT,
+    [ControlarSeq_ApEmp] BIT,
+    [UsrAlt_ApEmp] VARCHAR(MAX),
+    [DataAlt_ApEmp] DATETIME,
+    [Anexos_ApEmp] TINYINT,
+    [NumEstruturaAprovacao_ApEmp] INT,
+    [Num_ApEmp] INT,
+    [Obra_ApEmp] VARCHAR(MAX),
+    [GerarProcUltAprovacao_ApEmp] TINYINT,
+    PRIMARY KEY ([Empresa_ApEmp], [Num_ApEmp])
+);
 CREATE TABLE [AprovacaoAcordoCorporativo] (
     [Num_aac] INT IDENTITY(1,1),
     [NumAc_aac] INT,
@@ -1352,6 +1365,15 @@ CREATE TABLE [ApuracaoCPRB] (
     [Adicao_ApCprb] NUMERIC(18,6),
     [PerRedContribAutomatico_ApCprb] BIT,
     PRIMARY KEY ([Num_ApCprb])
+);
+CREATE TABLE [ApuracaoCPRBAjustes] (
+    [Num_ApCprbA] INT,
+    [NumApCprbD_ApCprbA] INT,
+    [TipoAjuste_ApCprbA] TINYINT,
+    [ValAjuste_ApCprbA] FLOAT,
+    [CodAjuste_ApCprbA] INT,
+    [Observacao_ApCprbA] VARCHAR(MAX),
+    PRIMARY KEY ([Num_ApCprbA])
 );
 CREATE TABLE [ApuracaoCPRBDetalhe] (
     [Num_ApCprbD] INT IDENTITY(1,1),
@@ -1757,6 +1779,22 @@ CREATE TABLE [AuditoriaContabil] (
     [DataCad_audc] DATETIME,
     [UtilizarObraFiscal_audc] BIT,
     PRIMARY KEY ([Num_audc])
+);
+CREATE TABLE [AuditoriaContabilConciliacao] (
+    [Num_accl] BIGINT,
+    [NumAudc_accl] INT,
+    [NumMsc_accl] SMALLINT,
+    [Ano_accl] SMALLINT,
+    [Conta_accl] VARCHAR(MAX),
+    [Empresa_accl] SMALLINT,
+    [Obra_accl] VARCHAR(MAX),
+    [ValorContabil_accl] FLOAT,
+    [ValorFinanceiro_accl] FLOAT,
+    [ValorAjuste_accl] FLOAT,
+    [ValorDiferenca_accl] FLOAT,
+    [StatusValidacao_accl] TINYINT,
+    [ObraFiscal_accl] VARCHAR(MAX),
+    PRIMARY KEY ([NumAudc_accl], [Num_accl])
 );
 CREATE TABLE [AuditoriaContabilContaContabil] (
     [NumAudc_acc] INT,
@@ -2185,6 +2223,24 @@ CREATE TABLE [CadastroEmpreendimento] (
     [UsrAprov_Empree] VARCHAR(8),
     [CodTerr_Empree] VARCHAR(20),
     PRIMARY KEY ([Emp_Empree], [Num_Empree])
+);
+CREATE TABLE [CadastroEmpreendimentoHist] (
+    [Emp_EmpreeHist] SMALLINT,
+    [NumEmpree_EmpreeHist] VARCHAR(MAX),
+    [Num_EmpreeHist] INT,
+    [NomePre_EmpreeHist] VARCHAR(MAX),
+    [Descricao_EmpreeHist] VARCHAR(MAX),
+    [Obs_EmpreeHist] VARCHAR(MAX),
+    [Status_EmpreeHist] VARCHAR(MAX),
+    [DtEmpreendimento_EmpreeHist] DATETIME,
+    [UsrAprov_EmpreeHist] VARCHAR(MAX),
+    [DtAnalise_EmpreeHist] VARCHAR(MAX),
+    [Tipo_EmpreeHist] VARCHAR(MAX),
+    [UsrCad_EmpreeHist] VARCHAR(MAX),
+    [DtCad_EmpreeHist] DATETIME,
+    [Anexos_EmpreeHist] TINYINT,
+    [CodTerr_EmpreeHist] VARCHAR(MAX),
+    PRIMARY KEY ([Emp_EmpreeHist], [NumEmpree_EmpreeHist], [Num_EmpreeHist])
 );
 CREATE TABLE [CadastroMedico] (
     [CRM_cMed] VARCHAR(20),
@@ -3212,6 +3268,14 @@ CREATE TABLE [ConfigCategTributacao] (
     [UsrAlt_cctrib] VARCHAR(8),
     [DataAlt_cctrib] DATETIME,
     PRIMARY KEY ([CodTipoTrib_cctrib], [TipoImposto_cctrib])
+);
+CREATE TABLE [ConfigCobrancaAutoObras] (
+    [NumCca_ccao] INT,
+    [Empresa_ccao] SMALLINT,
+    [Obra_ccao] VARCHAR(MAX),
+    [UsrCad_ccao] VARCHAR(MAX),
+    [DataCad_ccao] DATETIME,
+    PRIMARY KEY ([NumCca_ccao], [Empresa_ccao], [Obra_ccao])
 );
 CREATE TABLE [ConfigCobrancaAutoStatusCob] (
     [NumCca_ccasc] INT,
@@ -11870,17 +11934,17 @@ CREATE TABLE [RecebAuto] (
     [NumVendPrc_Rea] INT,
     [Agrupado_Rea] TINYINT,
     [DataEmis_Rea] DATETIME,
-    [ValorPar_Rea] VARCHAR(MAX),
+    [ValorPar_Rea] NUMERIC(18,6),
     [Status_Rea] INT,
     [ComRes_Rea] TINYINT,
-    [ValRes_Rea] VARCHAR(MAX),
+    [ValRes_Rea] NUMERIC(18,6),
     [DataGera_REa] DATETIME,
     [NumArq_Rea] INT,
     [Antecipado_Rea] TINYINT,
     [StatusCarteira_Rea] TINYINT,
-    [ValDesc_Rea] VARCHAR(MAX),
-    [ValRecebido_Rea] VARCHAR(MAX),
-    [ValDescontoCondicional_Rea] VARCHAR(MAX),
+    [ValDesc_Rea] NUMERIC(18,6),
+    [ValRecebido_Rea] NUMERIC(18,6),
+    [ValDescontoCondicional_Rea] NUMERIC(18,6),
     [DataLimiteDescCond_Rea] DATETIME,
     PRIMARY KEY ([Banco_Rea], [Empresa_rea], [NumParcGerPrc_Rea], [NumParcPrc_Rea], [NumVendPrc_Rea], [ObraPrc_Rea], [SeuNum_Rea], [TipoPrc_Rea])
 );

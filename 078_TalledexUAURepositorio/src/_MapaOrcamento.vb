@@ -1733,7 +1733,7 @@ Public MustInherit Class _MapaOrcamento
     ''' Fills the current row from the info object. It either adds a row or reuses the loaded
     ''' row with the same key.
     ''' </summary>
-    Public Sub AddNew(ByVal objMapaOrcamentoInfo As MapaOrcamentoInfo)
+    Public Overloads Sub AddNew(ByVal objMapaOrcamentoInfo As MapaOrcamentoInfo)
         Try
             ' Validation runs before any row is added or found, so invalid input leaves the
             ' recordset untouched.

@@ -1019,7 +1019,7 @@ Public MustInherit Class _ModVenObr
                     ' A new JoinClause wrapper is built on every lookup, so its cached
                     ' condition fields are not shared between lookups. The key check in the
                     ' tear-off still prevents duplicate conditions.
-                    Return New JoinClause(MyBase.Parameter(JoinedAlias))
+                    Return New JoinClause(MyBase.Item(JoinedAlias))
                 End If
 
                 Return Nothing

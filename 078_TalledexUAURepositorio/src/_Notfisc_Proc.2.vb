@@ -27,7 +27,7 @@ Private _ColumnNamesCOM As Notfisc_ProcColumnNames
    Public Function LoadAll() As Boolean
        Dim where As System.Collections.Specialized.ListDictionary = Nothing
 
-       Return MyBase.LoadFromSql(MyBase.SQLAllDados)
+       Return MyBase.LoadFromSql(MyBase.SelectSQL)
 
    End Function
 #End Region

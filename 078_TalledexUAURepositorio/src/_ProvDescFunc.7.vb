@@ -248,6 +248,7 @@ Partial Public MustInherit Class _ProvDescFunc
 			End Set
 		End Property
 
+#If False Then ' declared with their properties in _ProvDescFunc.8.vb
 		'AtInat_PDFunc
 		Private _AtInat_PDFunc As UAUADODB.Field
 
@@ -380,6 +381,7 @@ Partial Public MustInherit Class _ProvDescFunc
 		'IncImp_PDFunc
 		Private _IncImp_PDFunc As UAUADODB.Field
 
+#End If
 	End Class
 
 #End Region

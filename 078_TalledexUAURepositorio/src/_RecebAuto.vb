@@ -295,9 +295,9 @@ End Class
 		End Property
 		Public Shared ReadOnly Property ValorPar_Rea As UAUADODB.Parameter
 			Get
-				' The four monetary columns and ValRes_Rea use DBTYPE_R8 with 18 and 6 as
+				' The four monetary columns and ValRes_Rea use adDouble with 18 and 6 as
 				' precision and scale, matching the Double properties that read and write them.
-				Return Talledex.UAU.DAL.UAUADODBUtil.CriaADODBAParameter("@ValorPar_Rea", UAUADODB.DataTypeEnum.DBTYPE_R8, 18 , 6)
+				Return Talledex.UAU.DAL.UAUADODBUtil.CriaADODBAParameter("@ValorPar_Rea", UAUADODB.DataTypeEnum.adDouble, 18 , 6)
 			End Get
 		End Property
 		Public Shared ReadOnly Property Status_Rea As UAUADODB.Parameter
@@ -312,7 +312,7 @@ End Class
 		End Property
 		Public Shared ReadOnly Property ValRes_Rea As UAUADODB.Parameter
 			Get
-				Return Talledex.UAU.DAL.UAUADODBUtil.CriaADODBAParameter("@ValRes_Rea", UAUADODB.DataTypeEnum.DBTYPE_R8, 18 , 6)
+				Return Talledex.UAU.DAL.UAUADODBUtil.CriaADODBAParameter("@ValRes_Rea", UAUADODB.DataTypeEnum.adDouble, 18 , 6)
 			End Get
 		End Property
 		Public Shared ReadOnly Property DataGera_REa As UAUADODB.Parameter
@@ -337,17 +337,17 @@ End Class
 		End Property
 		Public Shared ReadOnly Property ValDesc_Rea As UAUADODB.Parameter
 			Get
-				Return Talledex.UAU.DAL.UAUADODBUtil.CriaADODBAParameter("@ValDesc_Rea", UAUADODB.DataTypeEnum.DBTYPE_R8, 18 , 6)
+				Return Talledex.UAU.DAL.UAUADODBUtil.CriaADODBAParameter("@ValDesc_Rea", UAUADODB.DataTypeEnum.adDouble, 18 , 6)
 			End Get
 		End Property
 		Public Shared ReadOnly Property ValRecebido_Rea As UAUADODB.Parameter
 			Get
-				Return Talledex.UAU.DAL.UAUADODBUtil.CriaADODBAParameter("@ValRecebido_Rea", UAUADODB.DataTypeEnum.DBTYPE_R8, 18 , 6)
+				Return Talledex.UAU.DAL.UAUADODBUtil.CriaADODBAParameter("@ValRecebido_Rea", UAUADODB.DataTypeEnum.adDouble, 18 , 6)
 			End Get
 		End Property
 		Public Shared ReadOnly Property ValDescontoCondicional_Rea As UAUADODB.Parameter
 			Get
-				Return Talledex.UAU.DAL.UAUADODBUtil.CriaADODBAParameter("@ValDescontoCondicional_Rea", UAUADODB.DataTypeEnum.DBTYPE_R8, 18 , 6)
+				Return Talledex.UAU.DAL.UAUADODBUtil.CriaADODBAParameter("@ValDescontoCondicional_Rea", UAUADODB.DataTypeEnum.adDouble, 18 , 6)
 			End Get
 		End Property
 		Public Shared ReadOnly Property DataLimiteDescCond_Rea As UAUADODB.Parameter
@@ -1967,7 +1967,7 @@ End Class
 		Dim cmd As UAUADODB.Command = New CommandClass
 		Dim sbParameterNames As StringBuilder = New StringBuilder
 		Dim sbParameterValues As StringBuilder = New StringBuilder
-		cmd.CommandType = UAUADODB.CommandTypeEnum.CMD_TEXT
+		cmd.CommandType = UAUADODB.CommandTypeEnum.adCmdText
 
 		CreateParameters(cmd)
 
@@ -1997,7 +1997,7 @@ End Class
 	''' </summary>
 	Protected Overrides Function GetUpdateCommand() As UAUADODB.Command
 		Dim cmd As UAUADODB.Command = New CommandClass
-		cmd.CommandType = UAUADODB.CommandTypeEnum.CMD_TEXT
+		cmd.CommandType = UAUADODB.CommandTypeEnum.adCmdText
 		CreateParameters(cmd)
 		cmd.CommandText = MyBase.GetSQLUpdate(cmd.Parameters)
 		Return cmd
@@ -2012,7 +2012,7 @@ End Class
 		Dim cmd As UAUADODB.Command = New CommandClass
 		Dim p As UAUADODB.Parameter 
 
-		cmd.CommandType = UAUADODB.CommandTypeEnum.CMD_TEXT
+		cmd.CommandType = UAUADODB.CommandTypeEnum.adCmdText
 
 		cmd.Parameters.Append(Parameters.SeuNum_Rea)
 		cmd.Parameters.Append(Parameters.Banco_Rea)
@@ -2963,11 +2963,11 @@ End Class
 				' If the row was never loaded or was already removed, EOF is true and nothing in
 				' memory is touched.
 				If Not Me.DefaultView.EOF Then
-					Me.DefaultView.Delete(UAUADODB.AffectEnum.AD_AFFECTCURRENT)
+					Me.DefaultView.Delete(UAUADODB.AffectEnum.adAffectCurrent)
 					' Accepting the change right after the view delete marks the row as settled. A
 					' later batch update therefore does not send a second DELETE for a row already
 					' removed above.
-					Me.AcceptChanges(UAUADODB.AffectEnum.AD_AFFECTCURRENT)
+					Me.AcceptChanges(UAUADODB.AffectEnum.adAffectCurrent)
 				End If
 
 				' Must run on the same path as ArmazenarPosicaoEFiltro. Skipping it would leave

@@ -68,10 +68,10 @@ Public MustInherit Class _TabRet
 
 	Public Overridable Property Num_ret() As Int16
 		Get
-			   Return MyBase.GetInt16(ColumnNames.Num_ret)
+			   Return MyBase.GetShort(ColumnNames.Num_ret)
 		End Get
 		Set(ByVal Value As Int16)
-				MyBase.SetInt16(ColumnNames.Num_ret, Value)
+				MyBase.SetShort(ColumnNames.Num_ret, Value)
 		End Set
 	End Property
 
@@ -95,14 +95,14 @@ Public MustInherit Class _TabRet
 				return String.Empty
 			
 			Else
-				Return MyBase.GetInt16AsString(ColumnNames.Num_ret)
+				Return MyBase.GetShortAsString(ColumnNames.Num_ret)
 			End If
 		End Get
 		Set(ByVal Value As String)
 			If String.Empty = Value Then
 				Me.SetColumnNull(ColumnNames.Num_ret)
 			Else
-				Me.Num_ret = MyBase.SetInt16AsString(value)
+				Me.Num_ret = MyBase.SetShortAsString(value)
 			End If
 		End Set
 	End Property

@@ -147,20 +147,35 @@ namespace UAUADODB
         }
     }
 
-    public class CommandClass : Command
+    // ADO's _Command and _Parameter, through which callers cast a command or parameter to reach
+    // these members; classes, so that a file may also import them.
+    public abstract class _Command
+    {
+        public abstract string CommandText { get; set; }
+        public abstract CommandTypeEnum CommandType { get; set; }
+        public abstract Parameters Parameters { get; }
+    }
+
+    public abstract class _Parameter
+    {
+        public abstract string Name { get; set; }
+        public abstract ParameterDirectionEnum Direction { get; set; }
+    }
+
+    public class CommandClass : _Command, Command
     {
         private readonly Parameters _parameters = new Parameters();
         private readonly Properties _properties = new Properties();
 
         public Connection ActiveConnection { get; set; }
-        public string CommandText { get; set; } = "";
-        public CommandTypeEnum CommandType { get; set; } = CommandTypeEnum.adCmdUnknown;
+        public override string CommandText { get; set; } = "";
+        public override CommandTypeEnum CommandType { get; set; } = CommandTypeEnum.adCmdUnknown;
         public int CommandTimeout { get; set; } = 30;
         public bool Prepared { get; set; }
         public bool NamedParameters { get; set; }
         public string Name { get; set; } = "";
         public int State => (int)ObjectStateEnum.adStateClosed;
-        public Parameters Parameters => _parameters;
+        public override Parameters Parameters => _parameters;
         public Properties Properties => _properties;
 
         public Recordset Execute([System.Runtime.InteropServices.Optional] ref object RecordsAffected, [System.Runtime.InteropServices.Optional] ref object Parameters, int Options = -1)
@@ -186,13 +201,13 @@ namespace UAUADODB
         public void Cancel() { }
     }
 
-    public class ParameterClass : ADODB.Parameter
+    public class ParameterClass : _Parameter, ADODB.Parameter
     {
         private readonly Properties _properties = new Properties();
-        public string Name { get; set; } = "";
+        public override string Name { get; set; } = "";
         public object Value { get; set; }
         public DataTypeEnum Type { get; set; }
-        public ParameterDirectionEnum Direction { get; set; } = ParameterDirectionEnum.adParamInput;
+        public override ParameterDirectionEnum Direction { get; set; } = ParameterDirectionEnum.adParamInput;
         public int Size { get; set; }
         public byte Precision { get; set; }
         public byte NumericScale { get; set; }

@@ -12,9 +12,15 @@ namespace Microsoft.Office.Interop.Excel
     public enum XlSaveAsAccessMode { xlNoChange = 1, xlShared = 2, xlExclusive = 3 }
     public enum XlSheetVisibility { xlSheetVisible = -1, xlSheetHidden = 0, xlSheetVeryHidden = 2 }
 
+    // Excel's _Application interface: its Application member names the application itself.
+    public abstract class _Application
+    {
+        public Application Application => (Application)this;
+    }
+
     [ProgId("Excel.Application")]
     [ComVisible(true)]
-    public class Application
+    public class Application : _Application
     {
         public Application() { Workbooks = new Workbooks(this); }
         public Workbooks Workbooks { get; }
@@ -23,6 +29,7 @@ namespace Microsoft.Office.Interop.Excel
         public bool ScreenUpdating { get; set; } = true;
         public int Hwnd => 0;
         public Range ActiveCell => Workbooks.Count > 0 ? Workbooks[1].Worksheets[1].Cells[1, 1] : null;
+        public Range Columns => Workbooks.Count > 0 ? Workbooks[1].Worksheets[1].Columns : null;
         public void Quit() { }
     }
 
@@ -136,7 +143,11 @@ namespace Microsoft.Office.Interop.Excel
             }
         }
 
-        public Range Range(object cell1, object cell2 = null) => Cells.RangeOf(Convert.ToString(cell1));
+        public Range Range(object cell1, object cell2 = null) => cell1 as Range ?? Cells.RangeOf(Convert.ToString(cell1));
+
+        public void SaveAs(object filename = null, object fileFormat = null, object password = null, object writeResPassword = null,
+            object readOnlyRecommended = null, object createBackup = null, object addToMru = null, object textCodepage = null,
+            object textVisualLayout = null, object local = null) => parent.Parent.SaveAs(filename, fileFormat);
 
         public void Activate() { }
         public void Select() { }
@@ -153,6 +164,17 @@ namespace Microsoft.Office.Interop.Excel
     public class Comment
     {
         public string Text { get; set; }
+        public Shape Shape { get; } = new Shape();
+    }
+
+    public class Shape
+    {
+        public TextFrame TextFrame { get; } = new TextFrame();
+    }
+
+    public class TextFrame
+    {
+        public bool AutoMargins { get; set; }
     }
 
     public class Range
@@ -167,6 +189,11 @@ namespace Microsoft.Office.Interop.Excel
             RowCount = rowCount;
             ColumnCount = columnCount;
         }
+
+        // A value on its way into a cell: VB writes Cells(r, c) = text through the default property.
+        private readonly object looseValue;
+        private Range(object value) { looseValue = value; }
+        public static implicit operator Range(string value) => new Range(value);
 
         private int RowCount { get; }
         private int ColumnCount { get; }
@@ -193,11 +220,12 @@ namespace Microsoft.Office.Interop.Excel
                 if (column == null && row is string address) return RangeOf(address);
                 return new Range(sheet, Row + Convert.ToInt32(row) - 1, Column + Convert.ToInt32(column ?? 1) - 1, 1, 1);
             }
+            set { this[row, column].Value = value?.Value; }
         }
 
         public object Value
         {
-            get => sheet.Values.TryGetValue((Row, Column), out var v) ? v : null;
+            get => sheet == null ? looseValue : sheet.Values.TryGetValue((Row, Column), out var v) ? v : null;
             set { if (value == null) sheet.Values.Remove((Row, Column)); else sheet.Values[(Row, Column)] = value; }
         }
 
@@ -234,6 +262,31 @@ namespace Microsoft.Office.Interop.Excel
             Comment = new Comment { Text = Convert.ToString(text) };
             return Comment;
         }
+
+        /// <summary>Writes the rows of an ADO recordset from this cell on, field by field; returns the rows copied.</summary>
+        public int CopyFromRecordset(object data, object maxRows = null, object maxColumns = null)
+        {
+            int rows = 0;
+            int limit = maxRows == null ? int.MaxValue : Convert.ToInt32(maxRows);
+            object fields = Member(data, "Fields");
+            int count = Convert.ToInt32(Member(fields, "Count"));
+            if (maxColumns != null) count = Math.Min(count, Convert.ToInt32(maxColumns));
+            while (rows < limit && !Convert.ToBoolean(Member(data, "EOF")))
+            {
+                for (int c = 0; c < count; c++)
+                {
+                    object field = fields.GetType().GetProperty("Item", new[] { typeof(object) })?.GetValue(fields, new object[] { c })
+                        ?? fields.GetType().GetMethod("get_Item").Invoke(fields, new object[] { c });
+                    object value = Member(field, "Value");
+                    new Range(sheet, Row + rows, Column + c, 1, 1).Value = value is DBNull ? null : value;
+                }
+                data.GetType().GetMethod("MoveNext", Type.EmptyTypes).Invoke(data, null);
+                rows++;
+            }
+            return rows;
+        }
+
+        private static object Member(object target, string name) => target.GetType().GetProperty(name).GetValue(target, null);
 
         public object AutoFit() => true;
         public object Activate() => true;

@@ -69,7 +69,7 @@ namespace Talledex.UAU.Geral.AppService.UauAPIs
             int parametroMetodoLogin = 0;
             // Under AD login the AD user is sent with method flag 1; otherwise the UAU user is
             // sent with 0.
-            if (metodoAutenticacao == MetodoLogin.AutenticacaoAD)
+            if (metodoAutenticacao == MetodoLogin.UsuarioAD)
             {
                 parametroMetodoLogin = 1;
                 usuarioAutenticar = value.UsuarioAD;

@@ -14,7 +14,7 @@ Partial Public Class GerComissoes
     ''' Builds one group per installment row of the sales model, in the order the rows are read. It
     ''' resolves the due, first-interest and first-adjustment dates relative to the contract date.
     ''' </summary>
-    Public Function PreencherGrupoParcelasModelo(codigoModeloVenda As Integer, tipoParcelamento As Enumeradores.TipoParcelamentoModeloVenda, valorContrato As Double, data As Date) As List(Of DTOs.DTOAssistenteVendaGrupoParcela)
+    Public Function PreencherGrupoParcelasModelo(codigoModeloVenda As Integer, tipoParcelamento As Comp.Enumeradores.TipoParcelamentoModeloVenda, valorContrato As Double, data As Date) As List(Of DTOs.DTOAssistenteVendaGrupoParcela)
         Dim modVenParcela As New ModVenParcela
         Dim gerModVen As New GerModeloVenda
         Dim listaRetorno As New List(Of DTOs.DTOAssistenteVendaGrupoParcela)

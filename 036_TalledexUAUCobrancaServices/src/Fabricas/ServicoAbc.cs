@@ -19,6 +19,7 @@ using Talledex.UAU.Cobranca.Services.Modelos.PIX.ObjetoDeValor;
 using Talledex.UAU.Cobranca.Services.Modelos.StatusCode;
 using Talledex.UAU.Cobranca.Services.Servicos;
 using Talledex.UAU.Cobranca.Services.Servicos.Abc;
+using Talledex.UAU.Cobranca.Services.Servicos.Itau;
 using Talledex.UAU.Cobranca.Services.Tools;
 using Talledex.UAU.Cobrancas.Services.Data;
 using Talledex.UAU.Cobrancas.Services.Dominios;

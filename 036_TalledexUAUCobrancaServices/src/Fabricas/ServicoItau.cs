@@ -29,6 +29,8 @@ using System.Text;
 using Dradevio.Utils;
 using static RestSharp.Method;
 using RestRequest = RestSharp.RestRequest;
+using InfoAdicional = Talledex.UAU.Cobrancas.Services.Modelos.PIX.Itau.ObjetoDeValor.InfoAdicional;
+using ItensVenda = Talledex.UAU.Cobranca.Services.Modelos.ItensVenda;
 
 namespace Talledex.UAU.Cobranca.Services.Fabricas
 {

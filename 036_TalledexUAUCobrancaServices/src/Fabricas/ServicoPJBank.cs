@@ -627,7 +627,7 @@ namespace Talledex.UAU.Cobranca.Services.Fabricas
                     resultadoIntermediarioDto.banco_numero         = respostaPJBankEmissaoCobranca.banco_numero;
                     // The intermediary id comes from the local parameters, not from the service
                     // response.
-                    resultadoIntermediarioDto.codigo_intermediario = _padraoCobranca.ParametroIntermediario.Id_idc;
+                    resultadoIntermediarioDto.codigo_intermediario = (int)_padraoCobranca.ParametroIntermediario.Id_idc;
                     resultadoIntermediarioDto.codigo_de_barras = respostaPJBankEmissaoCobranca.codigo_de_barras;
                     
                     // The QR code does not come from the registration response. It is fetched with

@@ -222,7 +222,7 @@ Public Class AcompContratosController
             Dim objGerEmp As New GerEmpresas
             Dim dsAux As New DataSet
             If request.codigo_emp > 0 Then
-                Dim objEmp As Empresas = objGerEmp.ConsultarEmpresaChave(request.codigo_emp)
+                Dim objEmp As Talledex.UAU.Repositorio.Empresas = objGerEmp.ConsultarEmpresaChave(request.codigo_emp)
                 dsAux.Tables.Add(RetornaDataTable(objEmp.GetDataSet, "Empresas"))
             Else
                 dsAux.Tables.Add(RetornaDataTable(RecordsetToDataSet(objGerEmp.ConsultarEmpresasPorUsuario(request.usr_login)), "Empresas"))
@@ -466,7 +466,7 @@ Public Class AcompContratosController
     Public Function GravarAcompanhamento(ByVal request As GravarAcompanhamentoRequest) As IHttpActionResult
         Try
             Dim objGerPerm As New GerPermissoes
-            Dim validadeAcomp As New ValidadeAcompanhamento
+            Dim validadeAcomp As New Talledex.UAU.Comp.AcompContrato.ValidadeAcompanhamento
             Dim validaPerm As New Seguranca.ValidadePermissao
             Dim objGerContrato As New GerContratos
             'verificar aqui todas as devidas permissões de salvar um acompanhamento
@@ -492,11 +492,11 @@ Public Class AcompContratosController
                     request.acomp.CodGeral_aec = oGerAcompExecContrato.RetornarProxCodigoAcompGeralExeContratoPorEmpresaContrato(request.acomp.Empresa_aec, request.acomp.Contrato_aec)
                 End If
                 Dim acompanhamento As Talledex.UAU.Comp.AcompContrato.Acompanhamento = Utilitarios.ConvertModelOrInfo(Of Talledex.UAU.Comp.AcompContrato.Acompanhamento)(request.acomp)
-                Dim casadec_cont As CasaDecimal = Utilitarios.ConvertModelOrInfo(Of CasaDecimal)(request.casadec_contrato)
-                Dim casadec_geral As CasaDecimal = Utilitarios.ConvertModelOrInfo(Of CasaDecimal)(request.casadec_geral)
+                Dim casadec_cont As Talledex.UAU.Comp.CasaDecimal = Utilitarios.ConvertModelOrInfo(Of Talledex.UAU.Comp.CasaDecimal)(request.casadec_contrato)
+                Dim casadec_geral As Talledex.UAU.Comp.CasaDecimal = Utilitarios.ConvertModelOrInfo(Of Talledex.UAU.Comp.CasaDecimal)(request.casadec_geral)
                 Dim objBoletimMedicao As New BoletimMedicao
                 objBoletimMedicao = MontarDadosBoletimMedicao(acompanhamento.Empresa_aec, acompanhamento.Contrato_aec, acompanhamento)
-                Dim retorno As ValidadeAcompanhamento = oGerAcompExecContrato.GravarUmAcompanhamentoDeExecucaoDeContratoComTransação(acompanhamento, casadec_cont, casadec_geral, request.obra, request.mes_pl, request.indice, request.empresa_ativa, usuarioAutenticado, objBoletimMedicao)
+                Dim retorno As Talledex.UAU.Comp.AcompContrato.ValidadeAcompanhamento = oGerAcompExecContrato.GravarUmAcompanhamentoDeExecucaoDeContratoComTransação(acompanhamento, casadec_cont, casadec_geral, request.obra, request.mes_pl, request.indice, request.empresa_ativa, usuarioAutenticado, objBoletimMedicao)
                 Return Ok(retorno)
             End Using
         Catch ex As Exception
@@ -593,7 +593,7 @@ Public Class AcompContratosController
     <Route("PeriodoObra")>
     Public Function PeriodoObra(ByVal request As PeriodoObraRequest) As IHttpActionResult
         Try
-            Return Utilitarios.RetornaDataSetJson(PeriodoObraPorTipo(request.empresa, request.obra, EnumTipoBuscaMeses.MesesComMedicoes))
+            Return Utilitarios.RetornaDataSetJson(PeriodoObraPorTipo(request.empresa, request.obra, Talledex.UAU.Comp.EnumTipoBuscaMeses.MesesComMedicoes))
         Catch ex As Exception
             Return ResponseHandler.ServerError(ex)
         End Try
@@ -688,7 +688,7 @@ Public Class AcompContratosController
     Public Function AcompanharContrato(ByVal request As GravarAcompanhamentoContratoRequest) As Comp.ResultadoExecucao
         Try
             Dim objGerPerm As New GerPermissoes
-            Dim validadeAcomp As New ValidadeAcompanhamento
+            Dim validadeAcomp As New Talledex.UAU.Comp.AcompContrato.ValidadeAcompanhamento
             Dim validaPerm As New Seguranca.ValidadePermissao
             Dim objGerContrato As New GerContratos
             Dim acompanhamentos As New Acompanhamentos
@@ -724,21 +724,21 @@ Public Class AcompContratosController
                 End If
 
                 Dim objacomps As New Talledex.UAU.Comp.AcompContrato.AcompanhamentosServicosUnidades
-                Dim casadec_cont As CasaDecimal
-                Dim casadec_geral As CasaDecimal
+                Dim casadec_cont As Talledex.UAU.Comp.CasaDecimal
+                Dim casadec_geral As Talledex.UAU.Comp.CasaDecimal
                 Dim objBoletimMedicao As New BoletimMedicao
                 objBoletimMedicao = MontarDadosBoletimMedicao(request.empresa_ativa, acompanhamentos.ListaAcomp(0).Contrato_aec, acompanhamentos)
                 If request.casadec_cont Is Nothing Then
-                    casadec_cont = New CasaDecimal
+                    casadec_cont = New Talledex.UAU.Comp.CasaDecimal
                     casadec_cont = objGerContrBasico.ObterCasasDecimaisDoContrato(GerContratos.TipoConfigCasasDecimais.Aplicacao, request.empresa_ativa, request.acomp_exec_contrato.Contrato_aec)
                 Else
-                    casadec_cont = Utilitarios.ConvertModelOrInfo(Of CasaDecimal)(request.casadec_cont)
+                    casadec_cont = Utilitarios.ConvertModelOrInfo(Of Talledex.UAU.Comp.CasaDecimal)(request.casadec_cont)
                 End If
                 If request.casadec_geral Is Nothing Then
-                    casadec_geral = New CasaDecimal
+                    casadec_geral = New Talledex.UAU.Comp.CasaDecimal
                     casadec_geral = objconfig.ObterConfiguracaoDeCasasDecimais
                 Else
-                    casadec_geral = Utilitarios.ConvertModelOrInfo(Of CasaDecimal)(request.casadec_geral)
+                    casadec_geral = Utilitarios.ConvertModelOrInfo(Of Talledex.UAU.Comp.CasaDecimal)(request.casadec_geral)
                 End If
 
                 validadeAcomp.MensValidacao = oGerAcompExecContrato.GravarListaDeAcompanhamentoDeExecucaoDeContrato(acompanhamentos, casadec_cont, casadec_geral, request.obra, request.mes_pl, False,
@@ -885,7 +885,7 @@ Public Class AcompContratosController
         RecordsetToDataSet.Tables.Add(Dt)
     End Function
 
-    Private Function PeriodoObraPorTipo(ByVal empresa As Short, ByVal obra As String, ByVal tipoBuscaMeses As EnumTipoBuscaMeses) As DataSet
+    Private Function PeriodoObraPorTipo(ByVal empresa As Short, ByVal obra As String, ByVal tipoBuscaMeses As Talledex.UAU.Comp.EnumTipoBuscaMeses) As DataSet
         Try
             Dim dtPeriodo As New DataTable("Meses")
             Dim drwPeriodo As DataRow

@@ -561,7 +561,7 @@ Namespace Atendimento
             Try
                 Dim UsuarioOriginal As String = ""
                 Dim gerUsuario As New GerUsuarios
-                Dim UsuarioUau As New Usuarios
+                Dim UsuarioUau As New Talledex.UAU.Repositorio.Usuarios
 
                 If String.IsNullOrEmpty(request.usuariouau_destino) Then
                     Resultado.Sucesso = False

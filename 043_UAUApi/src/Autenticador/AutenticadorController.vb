@@ -122,7 +122,7 @@ Namespace Autenticador
                 Dim objGerPessoas As New GerPessoas
                 Dim dsUsuario As New DataSet
                 Dim objGerUsuarios As New GerUsuarios
-                Dim objUsuarios As New Usuarios
+                Dim objUsuarios As New Talledex.UAU.Repositorio.Usuarios
                 Dim dtUsuariosNivel As New DataTable
 
                 If objGerSeguranca.ConsultarMetodoLogin() = MetodoLogin.UsuarioAD Then
@@ -477,7 +477,7 @@ Namespace Autenticador
         End Function
 
         Private Function UsuarioAdVinculado(loginAd As String, loginUau As String) As Boolean
-            Dim objUsuarios As Usuarios = New GerUsuarios().ConsultarUsuarioPorLoginAD(loginAd)
+            Dim objUsuarios As Talledex.UAU.Repositorio.Usuarios = New GerUsuarios().ConsultarUsuarioPorLoginAD(loginAd)
             Return objUsuarios.RowCount > 0 AndAlso String.Equals(Trim(objUsuarios.Login_usr), Trim(loginUau), StringComparison.OrdinalIgnoreCase)
         End Function
 

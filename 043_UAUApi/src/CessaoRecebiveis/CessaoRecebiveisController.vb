@@ -348,7 +348,7 @@ Namespace CessaoRecebiveis
         ''' callers treat as unresolved.
         ''' </summary>
         Private Function ObterIdComprador(comprador As String) As Integer
-            Using dbPessoa = New Pessoas()
+            Using dbPessoa = New Talledex.UAU.Repositorio.Pessoas()
                 ' IsNumeric also accepts fractional text, which CInt rounds to a whole code.
                 If IsNumeric(comprador) Then
                     Return CInt(comprador)
@@ -430,7 +430,7 @@ Namespace CessaoRecebiveis
 
             Dim error_msg As New StringBuilder()
 
-            Using vendaCarteiraEmpresa As New Empresas()
+            Using vendaCarteiraEmpresa As New Talledex.UAU.Repositorio.Empresas()
                 vendaCarteiraEmpresa.LoadByPrimaryKey(request.Empresa)
                 If vendaCarteiraEmpresa.RowCount = 0 Then
                     error_msg.AppendLine($"Empresa informada {request.Empresa} não foi encontrada!")
@@ -448,7 +448,7 @@ Namespace CessaoRecebiveis
 
             ' pessoaFind is True when no person matched, and True produces the error below.
             Dim pessoaFind As Boolean = False
-            Using vendacarteiraPessoa As New Pessoas()
+            Using vendacarteiraPessoa As New Talledex.UAU.Repositorio.Pessoas()
                 If IsNumeric(request.Comprador) Then
                     vendacarteiraPessoa.LoadByPrimaryKey(CInt(request.Comprador))
                     pessoaFind = vendacarteiraPessoa.RowCount = 0
@@ -463,7 +463,7 @@ Namespace CessaoRecebiveis
                 error_msg.AppendLine($"Comprador informado {request.Comprador} não foi encontrado. Favor informar o código ou a descrição!")
             End If
 
-            Using vendacarteiraModeloVenda As New ModeloVenda()
+            Using vendacarteiraModeloVenda As New Talledex.UAU.Repositorio.ModeloVenda()
                 vendacarteiraModeloVenda.LoadByPrimaryKey(request.ModeloVendas)
                 If vendacarteiraModeloVenda.RowCount = 0 Then
                     error_msg.AppendLine($"Modelo de venda informado {request.ModeloVendas} não foi encontrado!")
@@ -548,7 +548,7 @@ Namespace CessaoRecebiveis
         ''' compare case-insensitively, the rest exactly. The result is informational, and
         ''' InserirContrato still proceeds.
         ''' </summary>
-        Private Function ValidarParcelasInformadas(listaRequest As List(Of Parcelas), listParcFind As List(Of ContasReceberInfo)) As String
+        Private Function ValidarParcelasInformadas(listaRequest As List(Of Models.CessaoRecebiveis.Parcelas), listParcFind As List(Of ContasReceberInfo)) As String
             Dim error_msg As New StringBuilder()
 
             Dim objetosNaoEncontrados = listaRequest.Where(
@@ -890,7 +890,7 @@ Namespace CessaoRecebiveis
         ''' Returns the requested receivables that pass the filters in the query below. listaParc
         ''' must not be empty, or the VALUES list is empty and the SQL cannot run.
         ''' </summary>
-        Private Function ConsultarParcelasInformadas(listaParc As List(Of Parcelas), dataIni As String, dataFim As String, usuarioLog As String) As List(Of ContasReceberInfo)
+        Private Function ConsultarParcelasInformadas(listaParc As List(Of Models.CessaoRecebiveis.Parcelas), dataIni As String, dataFim As String, usuarioLog As String) As List(Of ContasReceberInfo)
             Try
                 Dim error_msg As New Comp.ResultadoExecucao
                 Dim sqlBuilder As New StringBuilder()

@@ -206,7 +206,7 @@ Namespace Comissao
         <Route("ConsultarPropComisParc")>
         Public Function ConsultarPropComisParc(request As ConsultarPropComisParcRequest) As IHttpActionResult
             Dim gComissao As Comp.GerComissao = New Comp.GerComissao()
-            Dim propostaRepositorio As PropostaComissaoParcelamento = New PropostaComissaoParcelamento()
+            Dim propostaRepositorio As Talledex.UAU.Repositorio.PropostaComissaoParcelamento = New Talledex.UAU.Repositorio.PropostaComissaoParcelamento()
 
             Try
                 Return RetornaDataSetJson(

@@ -243,7 +243,7 @@ Namespace ConfigGerais
         ''' </remarks>
         <Route("ObterConfiguracaoDeCasasDecimais")>
         <Integracao>
-        <SwaggerResponse(HttpStatusCode.OK, "Requisição realizada com sucesso.", GetType(CasaDecimal))>
+        <SwaggerResponse(HttpStatusCode.OK, "Requisição realizada com sucesso.", GetType(Models.ConfigGerais.CasaDecimal))>
         <SwaggerResponse(HttpStatusCode.BadRequest, "Não foi possível realizar sua requisição. Verifique as mensagens de pendência.", GetType(ResponseHandler))>
         <SwaggerResponse(HttpStatusCode.InternalServerError, "Ocorreu um erro ao processar sua requisição.", GetType(ResponseHandler))>
         Public Function ObterConfiguracaoDeCasasDecimais() As IHttpActionResult

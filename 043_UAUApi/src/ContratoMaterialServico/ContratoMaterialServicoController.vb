@@ -18,7 +18,7 @@ Namespace ContratoMaterialServico
         <Route("ConsultaItensContratoPendente")>
         Public Function ConsultaItensContratoPendente(request As ConsultaItensContratoPendenteRequest) As IHttpActionResult
             Dim ger As New GerContratos
-            Return RetornaDataSetJson(RetornaDataSet(ger.ConsultarItensContratoPorEmpresaEContrato(request.cod_empresa, request.cod_contrato)))
+            Return RetornaDataSetJson(MetodosGerais.RetornaDataSet(ger.ConsultarItensContratoPorEmpresaEContrato(request.cod_empresa, request.cod_contrato)))
         End Function
 
 
@@ -59,7 +59,7 @@ Namespace ContratoMaterialServico
             Dim daoContrato As New GerContratos
             Dim rs As New UAUADODB.Recordset
             Try
-                Return RetornaDataSetJson(RetornaDataSet(daoContrato.ConsultarDescontosContrato(request.cod_empresa, request.cod_contrato)))
+                Return RetornaDataSetJson(MetodosGerais.RetornaDataSet(daoContrato.ConsultarDescontosContrato(request.cod_empresa, request.cod_contrato)))
             Catch ex As Exception
                 Return ResponseHandler.ServerError(ex)
             End Try

@@ -69,7 +69,7 @@ Namespace CorreioEletronico
                     objRet.AddMensagem("O corpo do e-mail é obrigatório. Não existe e-mail para ser enviado.")
                 End If
 
-                Dim objUsus As Usuarios = New GerUsuarios().ConsultarUsuariosAtivos
+                Dim objUsus As Talledex.UAU.Repositorio.Usuarios = New GerUsuarios().ConsultarUsuariosAtivos
 
                 objUsus.DefaultView.Filter = String.Format("{0}='{1}'", objUsus.ColumnNamesCOM.Login_usr, If(request.usuariouau_envio, String.Empty).ToUpper())
                 If String.IsNullOrEmpty(request.usuariouau_envio) OrElse objUsus.RowCount = 0 Then

@@ -261,7 +261,7 @@ Namespace DocumentosDigitais
 
                 ' Every unsupported extension is collected before returning, so the caller sees
                 ' all of them at once.
-                For Each item In request.ListaDeDocumentos
+                For Each item As DocumentoEnvelopeRequest In request.ListaDeDocumentos
                     ' Contains is an exact, case-sensitive match against the request's extension.
                     If Not ListaDeOpcoesDeTiposDeDocs.Contains(item.Extensao_envd) Then
                         MensagensValidacao.AppendLine($"A extensão {item.Extensao_envd} não é suportada para o envio de documentos")
@@ -331,7 +331,7 @@ Namespace DocumentosDigitais
 
                 AddHandler documentoDigiService.Executando, AddressOf Documentos_Excutando
 
-                For Each item In request.ListaDeDocumentos
+                For Each item As DocumentoEnvelopeRequest In request.ListaDeDocumentos
                     If Not ListaDeOpcoesDeTiposDeDocs.Contains(item.Extensao_envd) Then
                         MensagensValidacao.AppendLine($"A extensão {item.Extensao_envd} não é suportada para o envio de documentos")
                     End If
@@ -350,7 +350,7 @@ Namespace DocumentosDigitais
                 Dim RegexDocumentoFullName = "^\/[a-zA-Z0-9]*[.][a-zA-Z0-9]*"
                 Dim RegexDocumentoFullNameValidacao = New Regex(RegexDocumentoFullName)
 
-                For Each item In request.ListaDeDocumentos
+                For Each item As DocumentoEnvelopeRequest In request.ListaDeDocumentos
 
                     Dim documentoParaEnvio = New DocumentosDocSign
 

@@ -28,7 +28,7 @@ Namespace Equipamento
                 Dim dados As GerEquipamento = New GerEquipamento()
                 Dim consultarPatrimonioEquipamentoPorCodigoEquipamento As _Patrimonio = dados.ConsultarPatrimonioEquipamentoPorCodigoEquipamento(request.codigo_equipamento, request.relacionar_equipamento)
                 Dim listaPatrimonio = consultarPatrimonioEquipamentoPorCodigoEquipamento.GetInfoData()
-                Return Ok(Utilitarios.ConvertModelOrInfo(Of Patrimonio)(listaPatrimonio, Nothing))
+                Return Ok(Utilitarios.ConvertModelOrInfo(Of Models.Equipamento.Patrimonio)(listaPatrimonio, Nothing))
 
             Catch ex As Exception
                 Return ResponseHandler.ServerError(ex, "")

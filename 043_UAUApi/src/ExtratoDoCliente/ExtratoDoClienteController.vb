@@ -406,7 +406,7 @@ Namespace ExtratoDoCliente
             Dim coment As String
             Dim AvaAtend As New AvaliacaoAtendimento()
             Dim repAtend As New GerAtendimento()
-            Dim atend As Atendimento
+            Dim atend As Talledex.UAU.Repositorio.Atendimento
             Dim cod_atd As Integer
             Dim aux As String
             Dim gerAtendAutoConfig As GerAtendimentoAuto = New GerAtendimentoAuto()

@@ -294,7 +294,7 @@ Namespace Fvs
                 Dim anexoGerComp As New GerAnexo
                 Dim existeAnexo As Boolean = False
                 Dim anexoMobile As New UAUApi.Models.Anexo.EstruturaAnexoBase64()
-                Dim arquivo As New Arquivo
+                Dim arquivo As New Talledex.UAU.Geral.AppService.Integracao.Armazenamento.Entidade.Arquivo
                 Dim service As New ArquivosService
                 Dim _Execucao As UAUApi.Models.Fvs.ExecucaoFVS = params.Execucao
 
@@ -320,7 +320,7 @@ Namespace Fvs
 
                 If params.Execucao.Anexos.Count > 0 Then
 
-                    For Each anexo In params.Execucao.Anexos
+                    For Each anexo As UAUApi.Models.Anexo.EstruturaAnexoBase64 In params.Execucao.Anexos
 
                         anexoMobile = New UAUApi.Models.Anexo.EstruturaAnexoBase64()
 

@@ -16,7 +16,7 @@ Namespace GrupoPatrimonio
 
             Try
                 Dim comp_grupopatrimonio As New GerGrupoPatrimonio()
-                Dim rst As New UAUADODB.RecordsetClass
+                Dim rst As Talledex.UAU.Repositorio.GrupoPatrimonio
                 rst = comp_grupopatrimonio.ConsultarGrupoPatrimonio(request.consultar_por, request.filtro_pesquisa)
 
                 response = Utilitarios.RetornaDataSetJson(MetodosGerais.RetornaDataSet(rst.DefaultView, "GrupoPatrimonio"))

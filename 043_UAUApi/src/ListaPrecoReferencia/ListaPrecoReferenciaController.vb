@@ -270,7 +270,7 @@ Namespace ListaPrecoReferencia
                      .Contato = If(IsDBNull(item("Contato_lprf")), Nothing, item("Contato_lprf").ToString)
                  }).ToList
 
-                For Each fornecedor In listaFornecedores
+                For Each fornecedor As ListaDistribuida In listaFornecedores
 
                     repositorioItensFornecedorListaPrecoReferencia = compGerListaPrecoReferencia.ConsultarItensFornecedorListaPrecoReferencia(numeroLista, fornecedor.CodigoFornecedor, False, "", -1)
 

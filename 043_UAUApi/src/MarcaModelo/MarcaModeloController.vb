@@ -37,7 +37,7 @@ Namespace MarcaModelo
                     Case ConsultarPor.Todos
                         dados = servico.ConsultarMarcas().DefaultView
                 End Select
-                Return RetornaDataSetJson(RetornaDataSet(dados))
+                Return RetornaDataSetJson(MetodosGerais.RetornaDataSet(dados))
 
             Catch ex As Exception
                 Return ServerError(ex)

@@ -160,7 +160,7 @@ Namespace Medicao
             Try
                 Dim itensMedicao As List(Of Item)
                 Dim requerItens As New MedicaoContrato()
-                Dim objItens As New ItensMedicao()
+                Dim objItens As New Talledex.UAU.Repositorio.ItensMedicao()
                 Dim adiantSiMed As New AdContSiMed()
                 objItens = requerItens.ConsultarItensMedicao(medicao.Empresa, medicao.NumeroContrato, medicao.NumeroMedicao)
 
@@ -353,7 +353,7 @@ Namespace Medicao
 
                 ' Each measurement is filled by several further queries run in sequence, so the
                 ' cost grows with the number of rows returned.
-                For Each medicao In listaMedicoes
+                For Each medicao As MedicaoCompleta In listaMedicoes
                     System.Threading.Tasks.Task.Run(
                             Sub()
                                 Try

@@ -351,7 +351,7 @@ Namespace Medicao
                     executeResult = contMedicao.AtualizaSituacaoContratoUltimaMedicao(request.Empresa, request.NumeroContrato)
                     If Not executeResult.Sucesso Then
                         transactionMgr.RollbackTransaction()
-                        Return ResponseHandler.BadRequest(mensagem:=executeResult.Mensagem)
+                        Return ResponseHandler.BadRequest(menssagem:=executeResult.Mensagem)
                     End If
                 End If
 
@@ -368,7 +368,7 @@ Namespace Medicao
                 executeResult = contMedicao.InserirDadosItensMedicao(request.Empresa, request.NumeroContrato, request.NumeroMedicao, listaItensMedicaoContrato)
                 If Not executeResult.Sucesso Then
                     transactionMgr.RollbackTransaction()
-                    Return ResponseHandler.BadRequest(mensagem:=executeResult.Mensagem)
+                    Return ResponseHandler.BadRequest(menssagem:=executeResult.Mensagem)
                 End If
 
                 ' Discounts return no result here; only an exception from them stops the flow,
@@ -378,7 +378,7 @@ Namespace Medicao
                 executeResult = AtualizarAdiantamentosMedicao(request)
                 If Not executeResult.Sucesso Then
                     transactionMgr.RollbackTransaction()
-                    Return ResponseHandler.BadRequest(mensagem:=executeResult.Mensagem)
+                    Return ResponseHandler.BadRequest(menssagem:=executeResult.Mensagem)
                 End If
 
                 ' The disqualified-supplier check runs last inside the transaction, so a block
@@ -386,7 +386,7 @@ Namespace Medicao
                 executeResult = regMedicaoCOM.BloquearPagamentoFornecedorDesqualificadoComMensagem(request.Empresa, request.CodigoFornecedor)
                 If Not executeResult.Sucesso Then
                     transactionMgr.RollbackTransaction()
-                    Return ResponseHandler.BadRequest(mensagem:=executeResult.Mensagem)
+                    Return ResponseHandler.BadRequest(menssagem:=executeResult.Mensagem)
                 End If
 
                 ' The read-back runs after the commit, so it sees the saved measurement.

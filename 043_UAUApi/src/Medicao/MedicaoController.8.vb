@@ -114,7 +114,7 @@ Namespace Medicao
                     totalMedAdianto += boletimMedicaoContrato.GetColumn("ValorDescontado")
                     ' Recomputed on every row from the running sums, so only the value after the
                     ' last row matters. Sums of 1000, 500 and 200 give 1000 + 500 - 200 = 1300.
-                    ValorBrutoMedicao = Round(totalAdiant + valDiretCont - totalMedAdianto, 2, MidpointRounding.AwayFromZero)
+                    ValorBrutoMedicao = MetodosGerais.Round(totalAdiant + valDiretCont - totalMedAdianto, 2, MidpointRounding.AwayFromZero)
                     boletimMedicaoContrato.MoveNext()
 
                 End While
@@ -208,13 +208,13 @@ Namespace Medicao
 
                 ' Percentages of valcontrato, rounded to 2 places with ties away from zero. For
                 ' example, 50000 against 200000 gives 25.00.
-                boletimMedicao.MedicaoFisicaAcumulada = Round(((totalretido / valcontrato) * 100), 2, MidpointRounding.AwayFromZero)
-                boletimMedicao.ValoresADescontar = Round(((SaldoAdiant / valcontrato) * 100), 2, MidpointRounding.AwayFromZero)
-                boletimMedicao.SaldoContratualLiquido = Round(((valcontrato2 / valcontrato) * 100), 2, MidpointRounding.AwayFromZero)
-                boletimMedicao.VlrContratual = Round(valcontrato, 2, MidpointRounding.AwayFromZero)
+                boletimMedicao.MedicaoFisicaAcumulada = MetodosGerais.Round(((totalretido / valcontrato) * 100), 2, MidpointRounding.AwayFromZero)
+                boletimMedicao.ValoresADescontar = MetodosGerais.Round(((SaldoAdiant / valcontrato) * 100), 2, MidpointRounding.AwayFromZero)
+                boletimMedicao.SaldoContratualLiquido = MetodosGerais.Round(((valcontrato2 / valcontrato) * 100), 2, MidpointRounding.AwayFromZero)
+                boletimMedicao.VlrContratual = MetodosGerais.Round(valcontrato, 2, MidpointRounding.AwayFromZero)
                 ' The net balance subtracts both the last cumulative gross and the advance-based
                 ' gross from valcontrato.
-                boletimMedicao.VlrContratualLiquido = Round(valcontrato - totalretido - ValorBrutoMedicao, 2, MidpointRounding.AwayFromZero)
+                boletimMedicao.VlrContratualLiquido = MetodosGerais.Round(valcontrato - totalretido - ValorBrutoMedicao, 2, MidpointRounding.AwayFromZero)
                 boletimMedicao.Observacao = boletimMedicaoContrato.GetColumn("observacao")
                 boletimMedicao.Nota = "Do valor da medição aprovada serão deduzidos os valores de faturamento direto, adiantamentos e eventuais descontos realizados. Pelo presente instrumento, o Contratado reconhece que o valor da medição descrito acima reflete o total executado do escopo contratual, tendo sido o quantitativo executado integralmente medido, não fazendo jus a nenhum outro valor, seja a que título for, concedendo desde já a mais ampla, geral e irrevogável quitação à Contratante."
 

@@ -229,7 +229,7 @@ Namespace Medicao
                 Dim usuarios As New List(Of String)
                 Dim medicoes As New List(Of ConsultaUsuariosAprovacoesMedicaoRequest)
 
-                For Each medicao In request
+                For Each medicao As ConsultaAprovacaoMedicaoRequest In request
                     Dim dadosAprovacoes = cMedicao.ConsultaAprovacaoMedicao(medicao.empresa, medicao.contrato, medicao.cod_medicao)
                     usuarios = dadosAprovacoes.GetDataSet().Tables(0).AsEnumerable().[Select](Function(aprov) New String(CType(aprov("UsrAprov_apmed"), Char()))).ToList
 

@@ -668,7 +668,7 @@ Namespace Orcamento
 
         <Route("ConsultarServicoOrcadoDesintegrado")> _
         <Integracao>
-        <SwaggerResponse(HttpStatusCode.OK, "Serviço orçado desintegrado", GetType(List(Of Planilha)))>
+        <SwaggerResponse(HttpStatusCode.OK, "Serviço orçado desintegrado", GetType(List(Of Models.Orcamento.Planilha)))>
         <SwaggerResponse(HttpStatusCode.BadRequest, "Não foi possível realizar sua requisição.", GetType(ResponseHandler))>
         <SwaggerResponse(HttpStatusCode.InternalServerError, "Ocorreu um erro ao processar sua requisição.", GetType(ResponseHandler))>
         Public Function ConsultarServicoOrcadoDesintegrado(request As ConsultarServicoOrcadoDesintegrado) As IHttpActionResult
@@ -676,7 +676,7 @@ Namespace Orcamento
             ' Built before the Try. An exception here, for instance numOrcamento outside the Short
             ' range, is not turned into the ServerError response.
             Dim orcamento As New Talledex.UAU.Obras.Classes.Orcamento(request.empresa, request.obra, CShort(request.numOrcamento))
-            Dim lista = New List(Of Planilha)
+            Dim lista = New List(Of Models.Orcamento.Planilha)
 
             Try
 
@@ -684,7 +684,7 @@ Namespace Orcamento
                 ' False for flags. CivilPes_pla is the one numeric column whose null becomes -1.
                 ' Integrado_pla is read without a null check.
                 lista = (From p As PlanilhaInfo In orcamento.ConsultarServicoOrcadoDesintegrado
-                         Select New Planilha With {.Empresa_pla = p.Empresa_pla,
+                         Select New Models.Orcamento.Planilha With {.Empresa_pla = p.Empresa_pla,
                                                   .Obra_pla = p.Obra_pla,
                                                   .NumOrca_pla = p.NumOrca_pla,
                                                   .Serv_pla = p.Serv_pla,

@@ -132,7 +132,7 @@ Namespace PedidoCompra
         ''' no value and zero or Nothing fields become NULL columns. Cotada, Anexos, Anexo, NumOrca
         ''' and PrecoOrc fall back to 0 instead.
         ''' </summary>
-        Private Function ConverterItemCotServInfo(Item As ItensCotServ_temp) As Talledex.UAU.Repositorio.ItensCotServ_tempInfo
+        Private Function ConverterItemCotServInfo(Item As Models.PedidoCompra.ItensCotServ_temp) As Talledex.UAU.Repositorio.ItensCotServ_tempInfo
             Try
 
                 Dim ItemInfo As New Talledex.UAU.Repositorio.ItensCotServ_tempInfo
@@ -469,7 +469,7 @@ Namespace PedidoCompra
         Function ConsultarInsumosGeral(ByVal request As ConsultarInsumosGeralRequest) As System.Web.Http.IHttpActionResult
 
             Dim gerPedidos As New GerPedidos
-            Dim insumosGeral As New InsumosGeral
+            Dim insumosGeral As New Talledex.UAU.Repositorio.InsumosGeral
 
             Try
                 ' The third and fourth arguments are fixed at 0 and an empty string for this
@@ -546,7 +546,7 @@ Namespace PedidoCompra
         Function ValidarPlanejamentoDisponivelQuantidade(ByVal request As ValidarPlanejamentoDisponivelQuantidadeRequest) As System.Web.Http.IHttpActionResult
 
             Dim gerPedidos As New GerPedidos
-            Dim lista As New List(Of ItemPlanejamentoInsuficiente)
+            Dim lista As New List(Of Talledex.UAU.Comp.SiPendente.ItemPlanejamentoInsuficiente)
             Dim vinculos As New List(Of SiPendente.VinculoSiPedido)
             Try
                 ' listavinculosi_pedido must not be Nothing here. Iterating Nothing throws, and
@@ -572,7 +572,7 @@ Namespace PedidoCompra
         Function ValidarPlanejamentoDisponivelVerba(ByVal request As ValidarPlanejamentoDisponivelVerbaRequest) As System.Web.Http.IHttpActionResult
 
             Dim gerPedidos As New GerPedidos
-            Dim lista As New List(Of ItemPlanejamentoInsuficiente)
+            Dim lista As New List(Of Talledex.UAU.Comp.SiPendente.ItemPlanejamentoInsuficiente)
             Dim vinculos As New List(Of SiPendente.VinculoSiPedido)
             Try
                 ' listavinculosi_pedido must not be Nothing here, for the same reason as in the
@@ -596,7 +596,7 @@ Namespace PedidoCompra
         Function ValidarPlanejamentoDisponivel(ByVal request As ValidarPlanejamentoDisponivelRequest) As System.Web.Http.IHttpActionResult
 
             Dim gerPedidos As New GerPedidos
-            Dim lista As New List(Of ItemPlanejamentoInsuficiente)
+            Dim lista As New List(Of Talledex.UAU.Comp.SiPendente.ItemPlanejamentoInsuficiente)
             Dim vinculos As New List(Of SiPendente.VinculoSiPedido)
             Try
 

@@ -40,7 +40,7 @@ Namespace PedidoCompra
 
             Try
 
-                Dim insumo As InsumosGeral
+                Dim insumo As Talledex.UAU.Repositorio.InsumosGeral
                 Dim cnsGerInsGeral As New GerInsumosGeral
                 insumo = cnsGerInsGeral.ConsultarInsumosGeralPorChave(request.cod_ins)
 

@@ -19,7 +19,7 @@ Namespace Pessoas
         ''' </summary>
         Private Function PreencheListaPessoaEndereco(codPes As Integer) As List(Of pessoaEndereco)
             Dim retClienteEndereco As New List(Of pessoaEndereco)
-            Dim rsPesEndereco As New PesEndereco
+            Dim rsPesEndereco As New Talledex.UAU.Repositorio.PesEndereco
             Dim compGerPessoas As New Talledex.UAU.Comp.GerPessoas
             Try
                 rsPesEndereco = compGerPessoas.ConsultarEnderecoPessoasPorCod(codPes)
@@ -82,7 +82,7 @@ Namespace Pessoas
         ''' </summary>
         Private Function PreencheListaPessoaFisica(codPes As Integer) As List(Of PessoaFisica)
             Dim retClientePessoaFisica As New List(Of PessoaFisica)
-            Dim rsPesFis As New PesFis
+            Dim rsPesFis As New Talledex.UAU.Repositorio.PesFis
             Dim rsSalario As New SalarioFunc
             Dim compGerPessoas As New Talledex.UAU.Comp.GerPessoas
             Try
@@ -210,7 +210,7 @@ Namespace Pessoas
         ''' </summary>
         Private Function PreencheListaPessoaJuridica(codPes As Integer) As List(Of PessoaJuridica)
             Dim retClientePessoaJuridica As New List(Of PessoaJuridica)
-            Dim rsPesJur As New PesJur
+            Dim rsPesJur As New Talledex.UAU.Repositorio.PesJur
             Dim compGerPessoas As New Talledex.UAU.Comp.GerPessoas
             Try
 
@@ -249,7 +249,7 @@ Namespace Pessoas
         ''' </summary>
         Private Function PreencheListaPessoaDocumento(codPes As Integer) As List(Of PessoasDocumento)
             Dim retClientePessoaDocumento As New List(Of PessoasDocumento)
-            Dim rsPesDocumento As New PessoasDoc
+            Dim rsPesDocumento As New Talledex.UAU.Repositorio.PessoasDoc
             Dim compGerPessoas As New Talledex.UAU.Comp.GerPessoas
             Try
 

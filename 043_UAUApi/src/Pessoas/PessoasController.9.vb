@@ -33,7 +33,7 @@ Namespace Pessoas
             Dim qtdTelefonePrincipal As Integer = 0
 
             Try
-                Dim nomeUsuario As String = UsuarioAutenticado()
+                Dim nomeUsuario As String = AutenticadorHandler.UsuarioAutenticado()
 
                 If request Is Nothing Then
                     Return BadRequest("Preenchimento do request é obrigatório.")
@@ -199,7 +199,7 @@ Namespace Pessoas
             Dim perm As New Comp.GerPermissoes
 
             Try
-                Dim nomeUsuario As String = UsuarioAutenticado()
+                Dim nomeUsuario As String = AutenticadorHandler.UsuarioAutenticado()
 
                 If request Is Nothing Then
                     Return BadRequest("Preenchimento do request é obrigatório.")
@@ -274,7 +274,7 @@ Namespace Pessoas
             Dim perm As New Comp.GerPermissoes
 
             Try
-                Dim nomeUsuario As String = UsuarioAutenticado()
+                Dim nomeUsuario As String = AutenticadorHandler.UsuarioAutenticado()
 
                 If request Is Nothing Then
                     Return BadRequest("Preenchimento do request é obrigatório.")
@@ -315,7 +315,7 @@ Namespace Pessoas
         End Function
 
         <Route("AlterarContaPadrao")>
-        <Helpers.Integracao>
+        <Integracao>
         <HttpPost>
         <SwaggerResponse(HttpStatusCode.OK, "Arquivo")>
         <SwaggerResponse(HttpStatusCode.InternalServerError, "Ocorreu um erro ao processar sua requisição.", GetType(ResponseHandler))>
@@ -332,7 +332,7 @@ Namespace Pessoas
             If request Is Nothing Then
                 Return BadRequest("Preenchimento do request é obrigatório.")
             Else
-                nomeUsuario = UsuarioAutenticado()
+                nomeUsuario = AutenticadorHandler.UsuarioAutenticado()
                 Dim possuiPermissaoAlterar = ger.PossuiPermissao(nomeUsuario, "GEBCOPES", Comp.EnumPermissaoUAU.permissaoAlterar)
 
                 If Not possuiPermissaoAlterar Then

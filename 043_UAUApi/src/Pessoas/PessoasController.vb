@@ -419,7 +419,7 @@ Namespace Pessoas
 
             ' There is no Try here. A database error propagates instead of passing through
             ' ResponseHandler.ServerError.
-            Dim repositorioPessoas As New Pessoas
+            Dim repositorioPessoas As New Talledex.UAU.Repositorio.Pessoas
 
             ' Only Cod_pes is loaded, which is enough to return the code.
             repositorioPessoas.Query.AddResultColumn(repositorioPessoas.ColumnNamesCOM.Cod_pes)
@@ -443,7 +443,7 @@ Namespace Pessoas
         Public Function ConsultarPessoasPorCPFCNPJDataNascimento(request As ConsultarPessoasPorCPFCNPJDataNascimentoRequest) As IHttpActionResult
             Dim PessoaAux As New GerPessoas
             Try
-                Return Utilitarios.RetornaDataSetJson(MetodosGerais.RetornaDataSet(PessoaAux.ConsultarPessoasPorCPFCNPJDataNasc(request.cpf_cnpj, request.data_nasc, EnumStatus.Nenhum).DefaultView, "Pessoas"))
+                Return Utilitarios.RetornaDataSetJson(MetodosGerais.RetornaDataSet(PessoaAux.ConsultarPessoasPorCPFCNPJDataNasc(request.cpf_cnpj, request.data_nasc, Talledex.UAU.Comp.EnumStatus.Nenhum).DefaultView, "Pessoas"))
             Catch ex As Exception
 
                 Return ResponseHandler.ServerError(ex)

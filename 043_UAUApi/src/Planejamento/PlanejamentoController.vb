@@ -190,7 +190,7 @@ Namespace Planejamento
             Dim coeficiente As Double = 0
             Dim precoInsumo As Double = 0
             Dim compinsInfo As New Insumos()
-            Dim insumoGeral As InsumosGeral
+            Dim insumoGeral As Talledex.UAU.Repositorio.InsumosGeral
             Dim tipoInsumo As Byte = 0
             Dim G1G2 As Byte = 0
             Dim compinsClasse = New CompIns
@@ -476,7 +476,7 @@ Namespace Planejamento
             Dim planejamentoTotal As PlanTotal
             Dim planejamentoInsumo As PlanInsumo
             Dim servicoPlan As PlanServ
-            Dim insumoGeral As InsumosGeral
+            Dim insumoGeral As Talledex.UAU.Repositorio.InsumosGeral
             Dim classeGerInsumosGeral As New GerInsumosGeral
 
 
@@ -620,7 +620,7 @@ Namespace Planejamento
                         Continue For
                     End If
 
-                    periodo = ValidaTextoSomenteLetrasNumeros(ins.MesPl)
+                    periodo = MetodosGerais.ValidaTextoSomenteLetrasNumeros(ins.MesPl)
 
                     If Not IsNumeric(periodo) Or periodo.Length < 6 Or Mid(periodo, 1, 2) <= "00" Or Mid(periodo, 1, 2) >= "13" Or Mid(ins.MesPl, 3, 1) <> "/" Then
                         If Not resultado.Mensagem.Contains("O mês de planejamento deve ser do tipo numérico e estar no formato mm/yyyy. " & chavePl) Then
@@ -629,7 +629,7 @@ Namespace Planejamento
                         Continue For
                     End If
 
-                    If Not ValidaIntervaloDatetime(ConverterTextoEmData("01/" & ins.MesPl, "pt-BR")) Then
+                    If Not MetodosGerais.ValidaIntervaloDatetime(ConverterTextoEmData("01/" & ins.MesPl, "pt-BR")) Then
                         If Not resultado.Mensagem.Contains("O mês de planejamento deve estar entre 01/1753 e 12/9999. " & chavePl) Then
                             resultado.AddMensagem("O mês de planejamento deve estar entre 01/1753 e 12/9999. " & chavePl)
                         End If
@@ -893,13 +893,13 @@ Namespace Planejamento
                 End If
 
                 If Not String.IsNullOrEmpty(request.MesPl) Then
-                    periodo = ValidaTextoSomenteLetrasNumeros(request.MesPl)
+                    periodo = MetodosGerais.ValidaTextoSomenteLetrasNumeros(request.MesPl)
 
                     If Not IsNumeric(periodo) Or periodo.Length < 6 Or Mid(periodo, 1, 2) <= "00" Or Mid(periodo, 1, 2) >= "13" Or Mid(request.MesPl, 3, 1) <> "/" Then
                         Return ResponseHandler.BadRequest("O mês de planejamento deve ser do tipo numérico e estar no formato mm/yyyy.")
                     End If
 
-                    If Not ValidaIntervaloDatetime(ConverterTextoEmData("01/" & request.MesPl, "pt-BR")) Then
+                    If Not MetodosGerais.ValidaIntervaloDatetime(ConverterTextoEmData("01/" & request.MesPl, "pt-BR")) Then
                         Return ResponseHandler.BadRequest("O mês de planejamento deve estar entre 01/1753 e 12/9999.")
                     End If
                 End If
@@ -1588,8 +1588,8 @@ Namespace Planejamento
                     Return Me.Ok("A obra " & req.Obra & " não existe para a empresa " & CStr(req.Empresa) & ".")
                 End If
 
-                Dim strPeriodoInicial As String = ValidaTextoSomenteLetrasNumeros(req.MesInicial)
-                Dim strPeriodoFinal As String = ValidaTextoSomenteLetrasNumeros(req.MesFinal)
+                Dim strPeriodoInicial As String = MetodosGerais.ValidaTextoSomenteLetrasNumeros(req.MesInicial)
+                Dim strPeriodoFinal As String = MetodosGerais.ValidaTextoSomenteLetrasNumeros(req.MesFinal)
 
                 If Not IsNumeric(strPeriodoInicial) Or strPeriodoInicial.Length < 6 Or Mid(strPeriodoInicial, 1, 2) <= "00" Or Mid(strPeriodoInicial, 1, 2) >= "13" Or Mid(req.MesInicial, 3, 1) <> "/" Then
                     Return Me.Ok("O mês inicial deve ser do tipo numérico e estar no formato mm/yyyy.")
@@ -1603,11 +1603,11 @@ Namespace Planejamento
                     Return Me.Ok("O período inicial deve ser menor ou igual ao período final.")
                 End If
 
-                If Not ValidaIntervaloDatetime(ConverterTextoEmData("01/" & req.MesInicial, "pt-BR")) Then
+                If Not MetodosGerais.ValidaIntervaloDatetime(ConverterTextoEmData("01/" & req.MesInicial, "pt-BR")) Then
                     Return Me.Ok("O período válido para o mês inicial deve estar entre 01/1753 e 12/9999.")
                 End If
 
-                If Not ValidaIntervaloDatetime(ConverterTextoEmData("01/" & req.MesFinal, "pt-BR")) Then
+                If Not MetodosGerais.ValidaIntervaloDatetime(ConverterTextoEmData("01/" & req.MesFinal, "pt-BR")) Then
                     Return Me.Ok("O período válido para o mês final deve estar entre 01/1753 e 12/9999.")
                 End If
 

@@ -221,9 +221,9 @@ Namespace ProcessoPagamento
                 Dim pEmpresas As New GerEmpresas
                 Dim pObras As New GerObras
                 Dim pPessoas As New GerPessoas
-                Dim pInfo As New Usuarios
-                Dim pInfoEmpresa As New Empresas
-                Dim pInfoPessoa As New Pessoas
+                Dim pInfo As New Talledex.UAU.Repositorio.Usuarios
+                Dim pInfoEmpresa As New Talledex.UAU.Repositorio.Empresas
+                Dim pInfoPessoa As New Talledex.UAU.Repositorio.Pessoas
                 Dim pInfoExecucao As New Talledex.UAU.Comp.ResultadoExecucao
                 Dim pRs As Recordset = New RecordsetClass
                 Dim lstParcelaProcPag As List(Of Talledex.UAU.Comp.IntegracaoMobileAPI.ProcessoPagamento.DTOs.DVQParcelas)

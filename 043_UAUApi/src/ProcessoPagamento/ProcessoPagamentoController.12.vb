@@ -18,10 +18,10 @@ Namespace ProcessoPagamento
         ''' Builds one DVQParcelas per row, starting from the recordset's current position. It
         ''' leaves the cursor at EOF, and an empty recordset gives an empty list.
         ''' </summary>
-        Private Function PreencherListaParcelasDVQ(recordset As UAUADODB.Recordset) As List(Of DVQParcelas)
-            Dim listaDVQPreenchida As New List(Of DVQParcelas)
+        Private Function PreencherListaParcelasDVQ(recordset As UAUADODB.Recordset) As List(Of Talledex.UAU.Comp.IntegracaoMobileAPI.ProcessoPagamento.DTOs.DVQParcelas)
+            Dim listaDVQPreenchida As New List(Of Talledex.UAU.Comp.IntegracaoMobileAPI.ProcessoPagamento.DTOs.DVQParcelas)
             Do While Not recordset.EOF
-                Dim dvqParcelas As New DVQParcelas
+                Dim dvqParcelas As New Talledex.UAU.Comp.IntegracaoMobileAPI.ProcessoPagamento.DTOs.DVQParcelas
                 dvqParcelas.numero_processo = CInt(recordset.Fields("Num_proc").Value)
                 dvqParcelas.numero_parcela = CInt(recordset.Fields("NumParc_proc").Value)
 
@@ -194,11 +194,11 @@ Namespace ProcessoPagamento
             End Try
         End Function
 
-        Private Function PreencherProcessoParcela(ParcelaProc As List(Of DataRow)) As List(Of Parcelas)
+        Private Function PreencherProcessoParcela(ParcelaProc As List(Of DataRow)) As List(Of Models.ProcessoPagamento.Parcelas)
             Dim processoPagamento = New GerProcessoPagamento()
             Dim nfiscalProc = New Notfisc_Proc()
             Dim tributoVinvProc = New TributoVincProc()
-            Dim listaRetorno = New List(Of Parcelas)
+            Dim listaRetorno = New List(Of Models.ProcessoPagamento.Parcelas)
 
             Try
                 'Usa Parallel.ForEach para criar as parcelas

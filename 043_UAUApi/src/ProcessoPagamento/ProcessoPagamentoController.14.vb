@@ -214,16 +214,16 @@ Namespace ProcessoPagamento
                 If (Not processo.CodigoNovoBeneficiario Is Nothing) Or (Not processo.Parcela.NovoBeneficiario Is Nothing) Then
                     ' Both request fields are compared with the beneficiary stored on this
                     ' instalment, not with a process-level value.
-                    Dim codigoBeneficiarioProcesso = Dbl(repParc_Proc.CodPesNovoBeneficiario_proc)
+                    Dim codigoBeneficiarioProcesso = MetodosGerais.Dbl(repParc_Proc.CodPesNovoBeneficiario_proc)
                     Dim isAlteradoBeneficiario = codigoBeneficiarioProcesso <> processo.CodigoNovoBeneficiario
                     Dim isAlteradoParcela = codigoBeneficiarioProcesso <> processo.Parcela.NovoBeneficiario
                     If isAlteradoBeneficiario Or isAlteradoParcela Then
                         Dim fornecedor As Integer = 0
                         ' The instalment's beneficiary wins when it is non-zero. For example,
                         ' Parcela.NovoBeneficiario 0 and CodigoNovoBeneficiario 512 give 512.
-                        fornecedor = If(Dbl(processo.Parcela.NovoBeneficiario) <> 0,
-                                           Dbl(processo.Parcela.NovoBeneficiario),
-                                            Dbl(processo.CodigoNovoBeneficiario))
+                        fornecedor = If(MetodosGerais.Dbl(processo.Parcela.NovoBeneficiario) <> 0,
+                                           MetodosGerais.Dbl(processo.Parcela.NovoBeneficiario),
+                                            MetodosGerais.Dbl(processo.CodigoNovoBeneficiario))
                         If Not String.IsNullOrEmpty(msgEmissao) Then
                             Retorno.AddMensagem($"{msgEmissao}alterar o beneficiário.")
                             Retorno.Sucesso = False
@@ -264,7 +264,7 @@ Namespace ProcessoPagamento
                         ' An instalment value above zero changes only this instalment. Otherwise a
                         ' process value above zero is spread to every open instalment. If neither
                         ' is above zero, the checks still run but nothing is written or logged.
-                        If Dbl(processo.Parcela.NovoBeneficiario) > 0 Then
+                        If MetodosGerais.Dbl(processo.Parcela.NovoBeneficiario) > 0 Then
                             msgCmp.AppendLine(MontarComentarioAlteracaoProcesso($"O campo Novo Beneficiário foi alterado na parcela [{repParc_Proc.NumParc_Proc}]", repParc_Proc.CodPesNovoBeneficiario_proc & "", If(fornecedor = 0, "", CType(fornecedor, String))))
                             If fornecedor > 0 Then
                                 infoParc_Proc.CodPesNovoBeneficiario_proc = fornecedor
@@ -273,7 +273,7 @@ Namespace ProcessoPagamento
                             End If
 
                             repParc_Proc.Alter(infoParc_Proc)
-                        ElseIf Dbl(processo.CodigoNovoBeneficiario) > 0 Then
+                        ElseIf MetodosGerais.Dbl(processo.CodigoNovoBeneficiario) > 0 Then
                             Dim chavesParcelasAlteradas = ""
                             ' The keys of the instalments changed are read back from
                             ' chavesParcelasAlteradas for the history text.
@@ -310,7 +310,7 @@ Namespace ProcessoPagamento
 
                 If Not processo.Retroacao Is Nothing Then
                     'Alterar se campo for preenchido com 0 (zero) para retirar a retroação
-                    Dim isAlteradoRetroacao = Dbl(repDadosProcParam.GetColumn("Retroagir_ProcPar")) <> CType(processo.Retroacao, Double)
+                    Dim isAlteradoRetroacao = MetodosGerais.Dbl(repDadosProcParam.GetColumn("Retroagir_ProcPar")) <> CType(processo.Retroacao, Double)
                     If isAlteradoRetroacao Then
                         If Not String.IsNullOrEmpty(msgEmissao) Then
                             Retorno.AddMensagem($"{msgEmissao}alterar o campo de retroação.")
@@ -327,7 +327,7 @@ Namespace ProcessoPagamento
                             Return Retorno
                         End If
 
-                        msgCmp.AppendLine(MontarComentarioAlteracaoProcesso("O campo Retroação do processo foi alterado.", Dbl(repDadosProcParam.GetColumn("Retroagir_ProcPar")), processo.Retroacao))
+                        msgCmp.AppendLine(MontarComentarioAlteracaoProcesso("O campo Retroação do processo foi alterado.", MetodosGerais.Dbl(repDadosProcParam.GetColumn("Retroagir_ProcPar")), processo.Retroacao))
                         repDadosProcParamInfo.Retroagir_ProcPar = processo.Retroacao
                         repDadosProcParam.Alter(repDadosProcParamInfo)
                     End If
@@ -391,7 +391,7 @@ Namespace ProcessoPagamento
                 End If
 
                 If Not processo.TaxaJurosAtraso Is Nothing Then
-                    Dim isAlteradoTaxaJuros = Dbl(repDadosProcParam.GetColumn("PorcJuro_ProcPar")) <> processo.TaxaJurosAtraso
+                    Dim isAlteradoTaxaJuros = MetodosGerais.Dbl(repDadosProcParam.GetColumn("PorcJuro_ProcPar")) <> processo.TaxaJurosAtraso
                     If isAlteradoTaxaJuros Then
                         If Not String.IsNullOrEmpty(msgEmissao) Then
                             Retorno.AddMensagem($"{msgEmissao}alterar a taxa de juros de atraso.")
@@ -411,14 +411,14 @@ Namespace ProcessoPagamento
 
                         ' Rates are logged with two decimals, for example 2 becomes "2.00" and 0.5
                         ' becomes "0.50".
-                        msgCmp.AppendLine(MontarComentarioAlteracaoProcesso("O campo Taxa de Juros do processo foi alterado.", Format(Dbl(repDadosProcParam.GetColumn("PorcJuro_ProcPar")), "0.00"), Format(processo.TaxaJurosAtraso, "0.00")))
+                        msgCmp.AppendLine(MontarComentarioAlteracaoProcesso("O campo Taxa de Juros do processo foi alterado.", Format(MetodosGerais.Dbl(repDadosProcParam.GetColumn("PorcJuro_ProcPar")), "0.00"), Format(processo.TaxaJurosAtraso, "0.00")))
                         repDadosProcParamInfo.PorcJuro_ProcPar = processo.TaxaJurosAtraso
                         repDadosProcParam.Alter(repDadosProcParamInfo)
                     End If
                 End If
 
                 If Not processo.TaxaMultaAtraso Is Nothing Then
-                    Dim isAlteradoTaxaMulta = Dbl(repDadosProcParam.GetColumn("PorcMulta_ProcPar")) <> processo.TaxaMultaAtraso
+                    Dim isAlteradoTaxaMulta = MetodosGerais.Dbl(repDadosProcParam.GetColumn("PorcMulta_ProcPar")) <> processo.TaxaMultaAtraso
                     If isAlteradoTaxaMulta Then
                         If Not String.IsNullOrEmpty(msgEmissao) Then
                             Retorno.AddMensagem($"{msgEmissao}alterar a taxa de multa de atraso.")
@@ -435,7 +435,7 @@ Namespace ProcessoPagamento
                             Return Retorno
                         End If
 
-                        msgCmp.AppendLine(MontarComentarioAlteracaoProcesso("O campo Taxa de Multa do processo foi alterado.", Format(Dbl(repDadosProcParam.GetColumn("PorcMulta_ProcPar")), "0.00"), Format(processo.TaxaMultaAtraso, "0.00")))
+                        msgCmp.AppendLine(MontarComentarioAlteracaoProcesso("O campo Taxa de Multa do processo foi alterado.", Format(MetodosGerais.Dbl(repDadosProcParam.GetColumn("PorcMulta_ProcPar")), "0.00"), Format(processo.TaxaMultaAtraso, "0.00")))
                         repDadosProcParamInfo.PorcMulta_ProcPar = processo.TaxaMultaAtraso
                         repDadosProcParam.Alter(repDadosProcParamInfo)
                     End If
@@ -445,7 +445,7 @@ Namespace ProcessoPagamento
                     ' The NFe key may change only while the NFe status is null, empty or 1. It is
                     ' not compared with the stored key, so resending the same key still writes and
                     ' logs a change.
-                    If (IsDBNull(repDadosProcParam.GetColumn("StatusNFe_ProcPar"))) Or (Dbl(repDadosProcParam.GetColumn("StatusNFe_ProcPar")) = 1) Or
+                    If (IsDBNull(repDadosProcParam.GetColumn("StatusNFe_ProcPar"))) Or (MetodosGerais.Dbl(repDadosProcParam.GetColumn("StatusNFe_ProcPar")) = 1) Or
                         (repDadosProcParam.GetColumn("StatusNFe_ProcPar").ToString = String.Empty) Then
                         If Not String.IsNullOrEmpty(msgEmissao) Then
                             Retorno.AddMensagem($"{msgEmissao}alterar a chave da NFe.")

@@ -103,7 +103,7 @@ Namespace ProcessoPagamento
                 vincProcVend = oProces.ConsultarProcessoVinculadoVenda(ChaveProcessos)
                 ' Distinct companies of the parcels, used to load the user's bank accounts once
                 ' for the whole batch.
-                Dim ListEmpresaProc As List(Of Integer) = Parcelas.Select(Function(p) p.Empresa_proc).Distinct.ToList
+                Dim ListEmpresaProc As List(Of Integer) = Parcelas.Select(Function(p) CInt(p.Empresa_proc)).Distinct.ToList
 
                 If vincProcVend.RowCount > 0 Then
                     For Each item In vincProcVend.ToList(Of VincProcVendInfo)()

@@ -166,7 +166,7 @@ Partial Public Class ProcessoPagamentoController
                 oOutrosacrescDescontosinfo = New AcrescDesc_ProcInfo()
                 ' This single value feeds the item price, the parcel value and the discount value,
                 ' so the three always agree.
-                valorParc = ArredN(item.Valor, 2)
+                valorParc = MetodosGerais.ArredN(item.Valor, 2)
                 ' Incremented before use, so the first discount gets numeroUltimoDesconto + 1.
                 numDesconto = numDesconto + 1
                 codUnid = gerInsumo.ConsultarUnidInsumoGeral(item.ItemProcesso)

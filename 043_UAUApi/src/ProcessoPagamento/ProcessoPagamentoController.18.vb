@@ -36,7 +36,7 @@ Namespace ProcessoPagamento
             Dim mensagem As String = String.Empty
             Dim obterRemetente As Boolean = False
             Dim validacaoFiscal As New ValidacoesNotaFiscal
-            Dim repoPessoas As New Pessoas
+            Dim repoPessoas As New Talledex.UAU.Repositorio.Pessoas
             Dim usuario = AutenticadorHandler.UsuarioAutenticado()
             Dim repoObras As New Obras
             Dim objObras As New GerObras
@@ -253,12 +253,12 @@ Namespace ProcessoPagamento
             Dim rstRetorno As New ADODB.Recordset
             Dim resultado As New ResultadoExecucao
             Dim resultadoNF As New ResultadoExecucao
-            Dim repoEmpresas As New Empresas
+            Dim repoEmpresas As New Talledex.UAU.Repositorio.Empresas
             Dim gerEmpresas As New GerEmpresas
             Dim acompEntrega As New GerAcompEntrega
             Dim usuario = AutenticadorHandler.UsuarioAutenticado()
             Dim numNFAuxNota As String = ""
-            Dim repoPessoa As New Pessoas
+            Dim repoPessoa As New Talledex.UAU.Repositorio.Pessoas
             Dim gerPessoa As New GerPessoas
             Dim filial11Schemas As Boolean = False
             Try

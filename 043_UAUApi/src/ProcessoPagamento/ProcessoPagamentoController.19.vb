@@ -289,7 +289,7 @@ Partial Public Class ProcessoPagamentoController
             Dim componenteGerLogUsoSistema As New GerLogUsoSistema
             Dim listaDeBancos As New List(Of Integer)
             If request.ListaBanco IsNot Nothing Then
-                For Each registro In request.ListaBanco
+                For Each registro As Models.ProcessoPagamento.Bancos In request.ListaBanco
                     listaDeBancos.Add(registro.codigo)
                 Next
             End If
@@ -396,7 +396,7 @@ Partial Public Class ProcessoPagamentoController
             Dim gerAprovacao As New Talledex.UAU.Comp.GerAprovacao
             Dim retornoExec As New Talledex.UAU.Comp.ResultadoExecucao
             If request.ListaBanco IsNot Nothing Then
-                For Each registro In request.ListaBanco
+                For Each registro As Models.ProcessoPagamento.Bancos In request.ListaBanco
                     listaDeBancos.Add(registro.codigo)
                 Next
             End If

@@ -32,7 +32,7 @@ Namespace ProcessoPagamento
 
         <Route("ManutencaoParcelasProcesso")>
         <Integracao>
-        <SwaggerResponse(HttpStatusCode.OK, "Requisição realizada com sucesso.", GetType(ManutencaoParcelas))>
+        <SwaggerResponse(HttpStatusCode.OK, "Requisição realizada com sucesso.", GetType(Models.ProcessoPagamento.ManutencaoParcelas))>
         <SwaggerResponse(HttpStatusCode.BadRequest, "Não foi possível realizar sua requisição. Verifique as mensagens de retorno.", GetType(ResponseHandler))>
         <SwaggerResponse(HttpStatusCode.InternalServerError, "Ocorreu um erro ao processar sua requisição.", GetType(ResponseHandler))>
         Public Function ManutencaoParcelasProcesso(request As ManutencaoParcelasProcessoRequest) As IHttpActionResult
@@ -44,7 +44,7 @@ Namespace ProcessoPagamento
             Dim rsProcesso As New Dados_Proc
 
             Dim procesosoPagamento As New UAUApi.Models.ProcessoPagamento.ProcessoPagamento
-            Dim listaParcela As New List(Of Parcelas)
+            Dim listaParcela As New List(Of Models.ProcessoPagamento.Parcelas)
 
             Dim objGerObras As New GerObras
             Dim obraObj As New Talledex.UAU.Repositorio.Obras

@@ -32,7 +32,7 @@ Namespace ProcessoPagamento
             Dim tipoPagto = String.Empty
             Dim formaPagto = String.Empty
             Dim codigoTipoPgto As Integer
-            Dim pessoas As New Pessoas
+            Dim pessoas As New Talledex.UAU.Repositorio.Pessoas
             Dim gerNotaFiscalEntrada As New GerNotaFiscalEntrada
             Dim rsNota As New UAUADODB.Recordset
             Dim gerTipoVencimento As New GerTipoVencimento
@@ -74,7 +74,7 @@ Namespace ProcessoPagamento
                             Else
                                 ' Rounded to 2 decimals, the same rounding applied to each
                                 ' discount further down.
-                                infoParcProc.ValorParc_Proc = ArredN(itemDados.Valor, 2)
+                                infoParcProc.ValorParc_Proc = MetodosGerais.ArredN(itemDados.Valor, 2)
                             End If
 
                             ' This setting is read again for every installment. "0" and "1" map to
@@ -247,7 +247,7 @@ Namespace ProcessoPagamento
                                     ' in PreencherInfoDesconto, so DescParc_Proc equals the sum of
                                     ' that installment's discount records. Example: 1.234 and
                                     ' 2.111 give 1.23 + 2.11 = 3.34.
-                                    acrescimo = acrescimo + ArredN(itemDescontoDados.Valor, 2)
+                                    acrescimo = acrescimo + MetodosGerais.ArredN(itemDescontoDados.Valor, 2)
                                 Next
                             End If
                             infoParcProc.DescParc_Proc = acrescimo
@@ -369,7 +369,7 @@ Namespace ProcessoPagamento
                                 End If
 
                                 ' Rounded to 2 decimals, as in the sum that fills DescParc_Proc.
-                                desconto.Valor_acd = ArredN(itemDesconto.Valor, 2)
+                                desconto.Valor_acd = MetodosGerais.ArredN(itemDesconto.Valor, 2)
                                 desconto.Data_acd = CDate(itemDesconto.DataVencimento.ToString("d"))
                                 If String.IsNullOrEmpty(itemDesconto.Cap) Then
                                     desconto.SetColumnNull(desconto.ColumnNames.Cap_acd)

@@ -25,14 +25,14 @@ Namespace Proposta
         ''' <summary>
         ''' Builds one API parameter object per payment-plan row of the proposal's sales model.
         ''' </summary>
-        Private Function PreencherDadosParamModeloParcelasProposta(propModeloParc As PropostaModeloParc) As List(Of PropostaParamModeloVenda)
-            Dim lstPropParam = New List(Of PropostaParamModeloVenda)
+        Private Function PreencherDadosParamModeloParcelasProposta(propModeloParc As PropostaModeloParc) As List(Of Models.ModeloVenda.PropostaParamModeloVenda)
+            Dim lstPropParam = New List(Of Models.ModeloVenda.PropostaParamModeloVenda)
 
             ' Iteration starts at the recordset's current position, not the first row. Rows
             ' already passed before the call are not read, and the recordset is left at EOF
             ' afterwards. An empty recordset returns an empty list.
             While Not propModeloParc.DefaultView.EOF
-                Dim oPropM = New PropostaParamModeloVenda()
+                Dim oPropM = New Models.ModeloVenda.PropostaParamModeloVenda()
 
                 With oPropM
                     ' Every field is copied only when not DBNull, so a null column leaves the

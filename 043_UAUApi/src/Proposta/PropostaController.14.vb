@@ -65,13 +65,13 @@ Namespace Proposta
                 Dim dtoRecebimento As Talledex.UAU.Vendas.DTOs.Recebimento.DTORecebimentoSimplificado = Utilitarios.ConvertModelOrInfo(Of Talledex.UAU.Vendas.DTOs.Recebimento.DTORecebimentoSimplificado)(request.recebimento, {"parcelas", "tiporecebimento", "origemrecebimento"})
                 ' Origin is always VendasGeral, whatever the request sends. Origin, type and
                 ' parcels are left out of the conversion above and set explicitly here.
-                dtoRecebimento.OrigemRecebimento = EnumeradoresVenda.OrigemRecebimento.VendasGeral
+                dtoRecebimento.OrigemRecebimento = Talledex.UAU.Vendas.Enumeradores.EnumeradoresVenda.OrigemRecebimento.VendasGeral
                 ' This round-trips the date through a day-only string, which drops any time of
                 ' day.
                 dtoRecebimento.DataCalculo = Format(dtoRecebimento.DataCalculo, "dd/MM/yyyy")
                 dtoRecebimento.TipoRecebimento = request.recebimento.TipoRecebimento
 
-                If dtoRecebimento.TipoRecebimento = EnumeradoresVenda.TipoRecebimento.Parcial Then
+                If dtoRecebimento.TipoRecebimento = Talledex.UAU.Vendas.Enumeradores.EnumeradoresVenda.TipoRecebimento.Parcial Then
                     ' For a partial payment, the net amount received is the total of the payment
                     ' forms, not a value taken from the request body.
                     dtoRecebimento.ValorLiquidoRecebido = request.formaPagamento.ValorRecebido()
@@ -182,7 +182,7 @@ Namespace Proposta
                     Return BadRequest(msgErro)
                 End If
 
-                If dtoRecebimento.TipoRecebimento = EnumeradoresVenda.TipoRecebimento.Parcial Then
+                If dtoRecebimento.TipoRecebimento = Talledex.UAU.Vendas.Enumeradores.EnumeradoresVenda.TipoRecebimento.Parcial Then
                     If dtoRecebimento.Parcelas.Count > 1 Then
                         rsAux.MoveFirst()
 
@@ -234,9 +234,9 @@ Namespace Proposta
 
                 'Preenche valores de recebimentos com posterioridade à conversão do DTO.
                 Select Case dtoAssistenteRecebimento.TipoRecebimento
-                    Case EnumeradoresVenda.TipoRecebimento.Total
+                    Case Talledex.UAU.Vendas.Enumeradores.EnumeradoresVenda.TipoRecebimento.Total
                         gerRecebimento.PreencheValoresRecebimentoTotalParc(dtoAssistenteRecebimento.Parcelas, False, dtoRecebimento.ReceberResiduo)
-                    Case EnumeradoresVenda.TipoRecebimento.Parcial
+                    Case Talledex.UAU.Vendas.Enumeradores.EnumeradoresVenda.TipoRecebimento.Parcial
                         'Ordena parcelas: maior vencimento para o menor
                         gerRecebimento.OrdenaParcelasRecebimentoParcial(dtoAssistenteRecebimento.Parcelas, dtoRecebimento.DataRecebimento)
                         ' The distribution follows the list order, so the parcels must be sorted
@@ -286,7 +286,7 @@ Namespace Proposta
         ''' empty list with status OK.
         ''' </summary>
         <Route("ConsultarHierarquiaParcelas")>
-        <SwaggerResponse(System.Net.HttpStatusCode.OK, "Requisição realizada com sucesso.", GetType(HierarquiaParcelaDTO))>
+        <SwaggerResponse(System.Net.HttpStatusCode.OK, "Requisição realizada com sucesso.", GetType(Models.ComissaoHierarquia.HierarquiaParcelaDTO))>
         <SwaggerResponse(System.Net.HttpStatusCode.Unauthorized, "Usuário não está logado!", GetType(ResponseHandler))>
         <SwaggerResponse(System.Net.HttpStatusCode.InternalServerError, "Ocorreu um erro ao processar sua requisição.", GetType(ResponseHandler))>
         <Integracao()>
@@ -294,7 +294,7 @@ Namespace Proposta
 
             Dim gerComissao As New Talledex.UAU.Comp.GerComissao()
             Dim rs As UAUADODB.Recordset = New UAUADODB.RecordsetClass()
-            Dim oLista As New List(Of HierarquiaParcelaDTO)
+            Dim oLista As New List(Of Models.ComissaoHierarquia.HierarquiaParcelaDTO)
 
             rs = gerComissao.ConsultaParcelasADeduzirComissao(request.codigo)
 
@@ -304,7 +304,7 @@ Namespace Proposta
                 rs.MoveFirst()
                 While Not rs.EOF
                     oLista.Add(
-                        New HierarquiaParcelaDTO With {
+                        New Models.ComissaoHierarquia.HierarquiaParcelaDTO With {
                             .Codigo = rs.Fields("Num_cpd").Value,
                             .CodigoHierarquia = rs.Fields("CodHrq_cob").Value,
                             .TipoParcela = rs.Fields("TipoPar_cpd").Value,

@@ -135,7 +135,7 @@ Namespace Proposta
                     .ParteParcela = request.TipoRecebimento,
                     .Antecipacao = request.Antecipacao,
                     .ValorTotal = IIf(request.TipoRecebimento = 1, request.ValorLiquido, 0),
-                    .OrigemPedido = EnumeradoresVenda.OrigemRecebimento.Integracao,
+                    .OrigemPedido = Talledex.UAU.Vendas.Enumeradores.EnumeradoresVenda.OrigemRecebimento.Integracao,
                     .quantidadeFixaParcelas = request.QtdeParcelas,
                     .tipoFinanciamento = IIf(request.FormaPgto = 2, 4, 1)
                 }
@@ -302,7 +302,7 @@ Namespace Proposta
                     ' A single row with any other status rejects the whole cancellation, so every
                     ' row must be open.
                     While Not Repositorio.DefaultView.EOF
-                        If Repositorio.DefaultView.Fields("Status_pr").Value <> EnumeradoresVenda.StatusPedidoRecebimentoCartao.EmAberto Then
+                        If Repositorio.DefaultView.Fields("Status_pr").Value <> Talledex.UAU.Vendas.Enumeradores.EnumeradoresVenda.StatusPedidoRecebimentoCartao.EmAberto Then
                             Return ResponseHandler.BadRequest("O pedido de recebimento: " & request.Pedido & " não será cancelado porque existem parcelas vinculadas com status diferente de 0 - Em aberto.")
                         End If
                         Repositorio.MoveNext()
@@ -315,7 +315,7 @@ Namespace Proposta
                 objResultados = pedido.CancelarPedidoRecebimento(request.Pedido,
                                                          request.Empresa,
                                                          request.Obra,
-                                                         usuario, EnumeradoresVenda.OrigemCancelamentoPedido.Integracao)
+                                                         usuario, Talledex.UAU.Vendas.Enumeradores.EnumeradoresVenda.OrigemCancelamentoPedido.Integracao)
 
                 If objResultados.Sucesso Then
                     ' The cancellation has already succeeded here. A MensErr from this lookup
@@ -397,7 +397,7 @@ Namespace Proposta
                     ' EmAberto row.
                     While Not Repositorio.DefaultView.EOF
 
-                        If Repositorio.Status_pr = EnumeradoresVenda.StatusPedidoRecebimentoCartao.EmAberto Then
+                        If Repositorio.Status_pr = Talledex.UAU.Vendas.Enumeradores.EnumeradoresVenda.StatusPedidoRecebimentoCartao.EmAberto Then
                             condicaoSatisfeita = True
                             Exit While
                         End If

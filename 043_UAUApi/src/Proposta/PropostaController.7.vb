@@ -104,7 +104,7 @@ Partial Public Class PropostaController
         Dim GerPermissoes As New GerPermissoes
         Dim GerObra As New GerObras
         Dim objPessoas As New GerPessoas
-        Dim objPessoa As New Pessoas
+        Dim objPessoa As New Talledex.UAU.Repositorio.Pessoas
         Dim loginUsuario, vRes As String
         Dim mensagemErro As String = String.Empty
 
@@ -235,7 +235,7 @@ Partial Public Class PropostaController
 
                 If Not objPropostaParcela.DefaultView.EOF Then
 
-                    propostaRetorno.propostaPacelasGeradas = New List(Of PropostaParcelasGeradas)
+                    propostaRetorno.propostaPacelasGeradas = New List(Of Models.ModeloVenda.PropostaParcelasGeradas)
 
                     ' Reajusted installments are used only when the request carries both an
                     ' advance flag and a calculation date. The same date is passed as both the
@@ -264,7 +264,7 @@ Partial Public Class PropostaController
                 objPropostaModeloParc = GerPropostaVenda.ConsultarPropostaModeloParc(request.numProposta)
 
                 If Not objPropostaModeloParc.DefaultView.EOF Then
-                    propostaRetorno.propostaParamModeloParcelas = New List(Of PropostaParamModeloVenda)
+                    propostaRetorno.propostaParamModeloParcelas = New List(Of Models.ModeloVenda.PropostaParamModeloVenda)
                     propostaRetorno.propostaParamModeloParcelas = PreencherDadosParamModeloParcelasProposta(objPropostaModeloParc)
                 End If
 
@@ -286,7 +286,7 @@ Partial Public Class PropostaController
                 objPropostaComissaoParc = GerComissao.ConsultarPropComisParc(request.numProposta)
 
                 If Not objPropostaComissaoParc.DefaultView.EOF Then
-                    propostaRetorno.propostaComissaoParc = New List(Of ComissaoParcelamento)()
+                    propostaRetorno.propostaComissaoParc = New List(Of Models.Proposta.ComissaoParcelamento)()
                     propostaRetorno.propostaComissaoParc = PreencherDadosComissaoParcProposta(objPropostaComissaoParc)
                 End If
 

@@ -88,12 +88,12 @@ Namespace Proposta
             Return itemPorposata
         End Function
 
-        Private Function PreencherDadosParcelasProposta(ByVal propParcelas As PropostaParcela) As List(Of PropostaParcelasGeradas)
-            Dim itemParcelasGeradas As New List(Of PropostaParcelasGeradas)
+        Private Function PreencherDadosParcelasProposta(ByVal propParcelas As PropostaParcela) As List(Of Models.ModeloVenda.PropostaParcelasGeradas)
+            Dim itemParcelasGeradas As New List(Of Models.ModeloVenda.PropostaParcelasGeradas)
             ' This reads from the current position to EOF and leaves the cursor at EOF. Each row
             ' becomes one instalment, in cursor order.
             While propParcelas.DefaultView.EOF = False
-                Dim parcela As New PropostaParcelasGeradas
+                Dim parcela As New Models.ModeloVenda.PropostaParcelasGeradas
 
                 With parcela
                     ' Each null column leaves its property at the new object's default value.

@@ -411,7 +411,7 @@ Namespace Proposta
         Public Function BuscaIndicesReajuste() As IHttpActionResult
             Dim componenteTipoVenc As New GerIndices
 
-            Dim indicesPorStatus As DataSet = MetodosGerais.RetornaDataSet(componenteTipoVenc.ConsultarIndicesPorStatus(EnumStatusAtivoInativoFiltro.Todos), "Reajuste")
+            Dim indicesPorStatus As DataSet = MetodosGerais.RetornaDataSet(componenteTipoVenc.ConsultarIndicesPorStatus(Talledex.UAU.Comp.EnumStatusAtivoInativoFiltro.Todos), "Reajuste")
 
             Return Utilitarios.RetornaDataSetJson(indicesPorStatus)
         End Function

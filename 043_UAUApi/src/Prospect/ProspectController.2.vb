@@ -384,7 +384,7 @@ Namespace Prospect
       Public Function ExisteDocumentoCadastrado(request As ExisteDocumentoCadastradoRequest) As IHttpActionResult
          Try
             Using objBus As New GerProspect()
-               Dim objProspDoc As ProspectDoc = objBus.ConsultarDocumentoProspectPorChave(request.cod_prospect, request.tipo_doc)
+               Dim objProspDoc As Talledex.UAU.Repositorio.ProspectDoc = objBus.ConsultarDocumentoProspectPorChave(request.cod_prospect, request.tipo_doc)
                If objProspDoc.RowCount > 0 Then
                   Return Ok(True)
                Else

@@ -171,7 +171,7 @@ Namespace Prospect
 
             Try
                 Using gerProspect As New GerProspect
-                    Dim prospectFis As New ProspectFis
+                    Dim prospectFis As New Talledex.UAU.Repositorio.ProspectFis
 
                     Return Utilitarios.RetornaDataSetJson(MetodosGerais.RetornaDataSet(gerProspect.ConsultarDadosAdicionaisProspect(request.cod_prospect).DefaultView, "DadosAdicionais"))
 

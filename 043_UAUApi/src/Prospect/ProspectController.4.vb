@@ -169,7 +169,7 @@ Partial Public Class ProspectController
         Dim usuario As String = String.Empty
         Dim resultado As String = String.Empty
 
-        usuario = Autenticador.Helpers.AutenticadorHandler.UsuarioAutenticado
+        usuario = AutenticadorHandler.UsuarioAutenticado
 
         Try
             'Chama o metodo de importação da Camada COMP passando em qual tipo foi enviada a informação
@@ -199,7 +199,7 @@ Partial Public Class ProspectController
             Using GerProspect As New GerProspect()
                 MsgRetorno = String.Empty
 
-                Autenticado = Autenticador.Helpers.AutenticadorHandler.UsuarioAutenticado
+                Autenticado = AutenticadorHandler.UsuarioAutenticado
 
                 Prospect = GerProspect.ConsultarProspectPorChave(request.numeroProspect)
                 If Not CType(Prospect.DefaultView, UAUADODB.RecordsetClass).EOF Then
@@ -258,7 +258,7 @@ Partial Public Class ProspectController
                 semDependentes = False
             End If
 
-            request.login = Autenticador.Helpers.AutenticadorHandler.UsuarioAutenticado.ToUpper
+            request.login = AutenticadorHandler.UsuarioAutenticado.ToUpper
             ProspectInfo = PreencheDadosProspect(request.prospect, request.login)
             ProspectFis = PreencheDadosProspectFis(request.prospectFis, request.prospect.numeroProspect)
             EnderecoPrincipal = PreencheDadosProspectEnderecoPrincipal(request.prospectEnderecoPrincipal, request.prospect.numeroProspect)
@@ -322,7 +322,7 @@ Partial Public Class ProspectController
 
     Private Function PreencheDadosProspectDoc(listaProspectDoc As List(Of Models.Prospect.ProspectDoc), prospectNumero As Integer) As List(Of ProspectDocInfo)
         Dim strUsuarioSistema As String = String.Empty
-        strUsuarioSistema = Autenticador.Helpers.AutenticadorHandler.UsuarioAutenticado
+        strUsuarioSistema = AutenticadorHandler.UsuarioAutenticado
 
         Dim listaProspectDocRet As New List(Of ProspectDocInfo)
         Dim prospectDocInfoRet As ProspectDocInfo

@@ -121,7 +121,7 @@ Namespace Prospect
                                         produtoRetornoFis.numeroProfissao = DirectCast(.DefaultView.Fields("NumPro_ppf").Value, Integer)
                                     End If
                                     If (IsDBNull(.DefaultView.Fields("Renda_ppf").Value) = False) Then
-                                        produtoRetornoFis.valorRenda = Dbl(.DefaultView.Fields("Renda_ppf").Value)
+                                        produtoRetornoFis.valorRenda = MetodosGerais.Dbl(.DefaultView.Fields("Renda_ppf").Value)
                                     End If
                                     If (IsDBNull(.DefaultView.Fields("Moeda_ppf").Value) = False) Then
                                         produtoRetornoFis.moedaRenda = CStr(.DefaultView.Fields("Moeda_ppf").Value)

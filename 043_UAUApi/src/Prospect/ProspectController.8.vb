@@ -52,10 +52,10 @@ Namespace Prospect
             Return grauParentescoInfo
         End Function
 
-        Private Function AjustarDadosDeProstDependenteParaInfo(request As List(Of ProspectDependente)) As List(Of ProspectDependenteInfo)
+        Private Function AjustarDadosDeProstDependenteParaInfo(request As List(Of Models.Prospect.ProspectDependente)) As List(Of ProspectDependenteInfo)
 
             Dim lista As New List(Of ProspectDependenteInfo)
-            For Each itemRequest As ProspectDependente In request
+            For Each itemRequest As Models.Prospect.ProspectDependente In request
                 Dim prostDependente As New ProspectDependenteInfo
                 ' A missing, zero or negative holder number is stored as 0, which later disables
                 ' the holder existence check.

@@ -197,7 +197,7 @@ Namespace Prospect
         <Route("RetornarCodPesUsuario")>
         Public Function RetornarCodPesUsuario(request As RetornarCodPesUsuarioRequest) As IHttpActionResult
             Try
-                Dim Usuarios As New Usuarios
+                Dim Usuarios As New Talledex.UAU.Repositorio.Usuarios
                 Usuarios.Where.Login_usr.Value = request.login
                 Usuarios.Query.Load()
 

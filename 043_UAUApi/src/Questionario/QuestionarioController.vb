@@ -637,7 +637,7 @@ Namespace Questionario
                         End Using
 
                         Using gEmp As New GerEmpresas
-                            Dim repEmpEmp As New Empresas
+                            Dim repEmpEmp As New Talledex.UAU.Repositorio.Empresas
 
                             repEmpEmp = gEmp.ConsultarEmpresaChave(empresa)
 

@@ -25,7 +25,7 @@ Namespace Recebiveis
             Dim vendas As New List(Of VendasInfo)
             Dim itensVenda As New List(Of ItensComDescricao)
             Dim res As New RecebiveisResponse
-            Dim lista As New List(Of Venda)
+            Dim lista As New List(Of Models.Recebiveis.Venda)
             Dim parcelas As New List(Of ContasReceberInfo)
             Dim boletos As New List(Of BoletoComVenda)
             Dim pix As New List(Of PixComVenda)
@@ -59,13 +59,13 @@ Namespace Recebiveis
                 boletos = obj.ConsultarBoletosParcelaVenda(vendas)
                 pix = obj.ConsultarPixParcelaVenda(vendas)
                 For Each v In vendas.ToList
-                    Dim novaVenda As New Venda
+                    Dim novaVenda As New Models.Recebiveis.Venda
                     novaVenda.Empresa = v.Empresa_ven
                     novaVenda.Obra = v.Obra_Ven
                     novaVenda.Venda = v.Num_Ven
                     '* _____ PESQUISA ITENS ____ *'
                     For Each i In itensVenda.Where(Function(f) f.Empresa_Itv = v.Empresa_ven AndAlso f.Obra_Itv = v.Obra_Ven AndAlso f.NumVend_Itv = v.Num_Ven).ToList
-                        Dim itens As New ItensVenda
+                        Dim itens As New Models.Recebiveis.ItensVenda
                         itens.CodigoProduto = i.Produto_Itv
                         itens.DescProduto = i.Descricao_psc
                         itens.CodigoPersonalizacao = i.CodPerson_Itv

@@ -249,7 +249,7 @@ request.s_usuario, request.tipo_usuario, request.s_usuario)
             Dim usuarioAutenticado As String = UCase(AutenticadorHandler.UsuarioAutenticado())
             Try
                 If (Not IsNothing(request.Parcelas)) Then
-                    Dim listaDeParcelas As New List(Of Venda)
+                    Dim listaDeParcelas As New List(Of Talledex.UAU.Vendas.ObjetosDeNegocio.Venda.Venda)
                     listaDeParcelas = PreencherListaDeParcelasDaVenda(request.Parcelas)
                     lstBugsImportacao = oGerVendas.ImportarParcelasVendas(Talledex.UAU.Vendas.Enumeradores.EnumeradoresVenda.TipoImportacaoParcela.Shopping, listaDeParcelas, usuarioAutenticado, "API")
                     If (lstBugsImportacao.Count > 0) Then
@@ -264,11 +264,11 @@ request.s_usuario, request.tipo_usuario, request.s_usuario)
                 Return ResponseHandler.ServerError(e, "")
             End Try
         End Function
-        Private Function PreencherListaDeParcelasDaVenda(ByVal listaDeParcelas As List(Of UAUApi.Models.Shopping.Parcelas.ParcelaShoppingRequest)) As List(Of Venda)
+        Private Function PreencherListaDeParcelasDaVenda(ByVal listaDeParcelas As List(Of UAUApi.Models.Shopping.Parcelas.ParcelaShoppingRequest)) As List(Of Talledex.UAU.Vendas.ObjetosDeNegocio.Venda.Venda)
             Try
                 Dim traduzirParcelaLucrativo As TradutoraParcelaShopping = New TradutoraParcelaShopping()
                 Dim listaDeChaveDeVenda As New List(Of ChaveDaVenda)
-                Dim listaPrincipal As New List(Of Venda)
+                Dim listaPrincipal As New List(Of Talledex.UAU.Vendas.ObjetosDeNegocio.Venda.Venda)
                 'Gerando List de Chave da Venda
                 For Each parc In listaDeParcelas
                     If listaDeChaveDeVenda.Where(Function(v) v.Empresa = parc.Empresa And v.Obra = parc.Obra And v.Venda = CStr(parc.Numero)).Count = 0 Then
@@ -282,7 +282,7 @@ request.s_usuario, request.tipo_usuario, request.s_usuario)
                 Next
                 'Montando as vendas com as parcelas
                 For Each chaveVenda In listaDeChaveDeVenda
-                    Dim oVenda As New Venda With {
+                    Dim oVenda As New Talledex.UAU.Vendas.ObjetosDeNegocio.Venda.Venda With {
                                     .Empresa = chaveVenda.Empresa,
                                     .Obra = chaveVenda.Obra,
                                     .Numero = chaveVenda.Venda

@@ -193,7 +193,7 @@ Namespace Usuarios
                 Else
                     ' Login portal
                     Dim gerPessoas As New GerPessoas()
-                    Dim pessoa As Pessoas
+                    Dim pessoa As Talledex.UAU.Repositorio.Pessoas
                     Dim retornoValida As New RetornoMetodo
                     Dim _email As String
                     pessoa = gerPessoas.ConsultarPessoasPorLoginPortal(request.login)
@@ -240,7 +240,7 @@ Namespace Usuarios
                 Dim gerenUsuarios As New GerUsuarios()
                 Dim gerPessoas As New GerPessoas()
                 Dim repUsuarios As New Talledex.UAU.Repositorio.Usuarios()
-                Dim repPessoas As New Pessoas()
+                Dim repPessoas As New Talledex.UAU.Repositorio.Pessoas()
                 Dim retornoValida As RetornoMetodo
 
                 Dim _existEmailUsuarios As Boolean = gerenUsuarios.EmailEstaCadastrado(request.email)

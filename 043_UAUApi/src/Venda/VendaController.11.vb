@@ -272,8 +272,8 @@ Partial Public Class VendaController
                   .Modalidade = request.FormaPgto,
                   .ParteParcela = request.TipoRecebimento,
                   .Antecipacao = request.Antecipacao,
-                  .ValorTotal = IIf(request.TipoRecebimento = EnumeradoresVenda.TipoRecebimentoCartao.Total, request.ValorLiquido, 0),
-                  .OrigemPedido = EnumeradoresVenda.OrigemRecebimento.Integração,
+                  .ValorTotal = IIf(request.TipoRecebimento = Talledex.UAU.Vendas.Enumeradores.EnumeradoresVenda.TipoRecebimentoCartao.Total, request.ValorLiquido, 0),
+                  .OrigemPedido = Talledex.UAU.Vendas.Enumeradores.EnumeradoresVenda.OrigemRecebimento.Integração,
                   .quantidadeFixaParcelas = request.QtdeParcelas,
                    .tipoFinanciamento = IIf(request.FormaPgto = 2, 4, 1)
                  }
@@ -411,7 +411,7 @@ Partial Public Class VendaController
             ' A single row whose status is not EmAberto blocks the whole cancellation. Rows are
             ' not partly cancelled.
             While Not rp.DefaultView.EOF
-                If rp.DefaultView.Fields("Status_pr").Value <> EnumeradoresVenda.StatusPedidoRecebimentoCartao.EmAberto Then
+                If rp.DefaultView.Fields("Status_pr").Value <> Talledex.UAU.Vendas.Enumeradores.EnumeradoresVenda.StatusPedidoRecebimentoCartao.EmAberto Then
                     Return ResponseHandler.BadRequest("O pedido de recebimento: " &
                                                        request.Pedido &
                                                        " não será cancelado porque existem parcelas vinculadas com status diferente de 0 - Em aberto.")
@@ -423,7 +423,7 @@ Partial Public Class VendaController
 
             ' The origin is recorded as Integração, marking the cancellation as coming through
             ' this service.
-            rs = gp.CancelarPedidoRecebimento(request.Pedido, request.Empresa, request.Obra, usuarioLogado, EnumeradoresVenda.OrigemCancelamentoPedido.Integração)
+            rs = gp.CancelarPedidoRecebimento(request.Pedido, request.Empresa, request.Obra, usuarioLogado, Talledex.UAU.Vendas.Enumeradores.EnumeradoresVenda.OrigemCancelamentoPedido.Integração)
 
             If rs.Sucesso Then
                 ' The order is read again so the response shows its state after cancellation. A

@@ -42,7 +42,7 @@ Partial Public Class VendaController
                 Return ResponseHandler.BadRequest("Implementado apenas para usuários do tipo pessoa!", "")
             End If
 
-            Dim pes As Pessoas
+            Dim pes As Talledex.UAU.Repositorio.Pessoas
 
             pes = pessoas.ConsultarPessoasPorLoginPortal(userLogin)
 
@@ -74,7 +74,7 @@ Partial Public Class VendaController
         Dim _unidadesCompradas As New UAU.DAL.UAUrecordset
 
         Try
-            Dim _pessoa As Pessoas
+            Dim _pessoa As Talledex.UAU.Repositorio.Pessoas
 
             _pessoa = pessoas.ConsultarPessoasPorCpfCnpj(dados.CpfCnpj, EnumStatus.Todos)
 

@@ -241,12 +241,12 @@ Partial Public Class VendaController
                 End If
 
                 If request.Vendas.Where(Function(v) Not v.Venda.HasValue).Count > 0 Then
-                    For Each venda In request.Vendas
+                    For Each venda As VendasComManutencao In request.Vendas
                         IDsObraConcat &= venda.Empresa & "|" & venda.Obra & ","
                     Next
                     IDsObraConcat = Mid(IDsObraConcat.ToString, 1, IDsObraConcat.Length - 1)
                 ElseIf request.Vendas.Where(Function(v) Not v.Venda.HasValue).Count = 0 Then
-                    For Each venda In request.Vendas
+                    For Each venda As VendasComManutencao In request.Vendas
                         IDsVendasConcat &= venda.Empresa & "-" & venda.Obra & "/" & venda.Venda & ","
                     Next
                     If IDsVendasConcat.Length > 0 Then

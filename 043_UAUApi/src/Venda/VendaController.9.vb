@@ -35,7 +35,7 @@ Partial Public Class VendaController
             Dim oDtoCampanhaDescontoDisp As New UAUApi.Models.Venda.VendaIntegracao.CampanhaDescontoDisponivel
             Dim oDescontosCampanhaDisponiveis As UAUApi.Models.Venda.VendaIntegracao.DescontosCampanhaDisponiveis
 
-            Dim usuario As String = Autenticador.AutenticadorHandler.UsuarioAutenticado()
+            Dim usuario As String = AutenticadorHandler.UsuarioAutenticado()
             Dim oGerPermissao As New Talledex.UAU.Comp.GerPermissoes
             Dim oValidadePermissao As New Talledex.UAU.Comp.Seguranca.ValidadePermissao
             Dim oGerenciadorObras As New Talledex.UAU.Comp.GerObras
@@ -102,7 +102,7 @@ Partial Public Class VendaController
     <SwaggerResponse(HttpStatusCode.InternalServerError, Type:=GetType(ResponseHandler), Description:="Ocorreu um erro ao processar sua requisição.")>
     Public Function ConsultarResumoVenda(request As UAUApi.Models.Venda.ResumoVendaRequest) As System.Web.Http.IHttpActionResult
 
-        Dim _usuario As String = UCase(Autenticador.AutenticadorHandler.UsuarioAutenticado())
+        Dim _usuario As String = UCase(AutenticadorHandler.UsuarioAutenticado())
         Dim oGerPermissao As New Talledex.UAU.Comp.GerPermissoes
         Dim oValidadePermissao As New Talledex.UAU.Comp.Seguranca.ValidadePermissao
         Dim oGerenciadorObras As New Talledex.UAU.Comp.GerObras
@@ -303,7 +303,7 @@ Partial Public Class VendaController
         Dim resultado As String = String.Empty
         Dim oResultadoExecucao As New Talledex.UAU.Comp.ResultadoExecucao
         Dim oGerenciadorObras As New Talledex.UAU.Comp.GerObras
-        Dim usuario As String = Autenticador.AutenticadorHandler.UsuarioAutenticado()
+        Dim usuario As String = AutenticadorHandler.UsuarioAutenticado()
         Dim oGerVenda As New Talledex.UAU.Comp.GerVenda
         Dim oGerGestaoFinImob As New Talledex.UAU.Vendas.Gerenciadores.GerGestaoFinImob
         Dim objDadosRel As New UAUADODB.Recordset

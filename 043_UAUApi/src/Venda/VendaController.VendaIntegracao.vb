@@ -31,7 +31,7 @@ Partial Public Class VendaController
 
             'Preenche informações do recebimento
             Dim recebimentoSimplificado = Utilitarios.ConvertModelOrInfo(Of DTOs.Recebimento.DTORecebimentoSimplificado)(request.recebimento, New String() {"parcelas", "tiporecebimento", "origemrecebimento"})
-            recebimentoSimplificado.OrigemRecebimento = EnumeradoresVenda.OrigemRecebimento.ManutencaoDeVendas
+            recebimentoSimplificado.OrigemRecebimento = Talledex.UAU.Vendas.Enumeradores.EnumeradoresVenda.OrigemRecebimento.ManutencaoDeVendas
             recebimentoSimplificado.DataCalculo = Format(recebimentoSimplificado.DataCalculo, "dd/MM/yyyy")
             recebimentoSimplificado.TipoRecebimento = request.recebimento.TipoRecebimento
             recebimentoSimplificado.Parcelas = New List(Of DTOs.Recebimento.DTORecebimentoParcelaSimplificada)

@@ -29,7 +29,7 @@ namespace Talledex.UAU.ContratosVendas.Repositorios
         public void Deletar(int numMeioRecebimento)
         {
             var parcelasMeioRecebimentoRep = new ParcelasMeioRecebimento();
-            parcelasMeioRecebimentoRep.Delete(numMeioRecebimento);
+            parcelasMeioRecebimentoRep.Delete(new ParcelasMeioRecebimentoInfo { Num_Pmr = numMeioRecebimento });
         }
 
         public void DeletarTipoParcela(string tipoParcela)

@@ -128,7 +128,7 @@ Namespace Validacoes
 
                 ' At least two digits are required because the key takes its first two characters
                 ' from this code.
-                If Not Fiscal.Utilitarios.NFUtilitarios.ESomenteNumeros(CodigoIBGEFornecedor) OrElse CodigoIBGEFornecedor.Length < 2 Then
+                If Not UAU.Fiscal.Utilitarios.NFUtilitarios.ESomenteNumeros(CodigoIBGEFornecedor) OrElse CodigoIBGEFornecedor.Length < 2 Then
                     ListaErros.Add("O código do IBGE para a cidade " & FiltroEmitente & " não é válido.")
                 End If
                 ' Punctuation is removed and letters are uppercased, so a formatted CNPJ reduces
@@ -175,7 +175,7 @@ Namespace Validacoes
                 ' Verifying a supplied key is skipped when any field is already invalid, because
                 ' the Substring comparisons below depend on valid lengths.
                 If Not String.IsNullOrEmpty(NovaChave) AndAlso ListaErros.Count = 0 Then
-                    If NovaChave.Length <> 44 OrElse Fiscal.Utilitarios.NFUtilitarios.SomenteAlfaNumericos(NovaChave).Length <> 44 Then
+                    If NovaChave.Length <> 44 OrElse UAU.Fiscal.Utilitarios.NFUtilitarios.SomenteAlfaNumericos(NovaChave).Length <> 44 Then
                         ListaErros.Add("O número da chave do MDF-e não é válido. Este número deve ter 44 caracteres alfanuméricos. A chave do MDF-e não será gravada.")
                         Return False
                     End If
@@ -352,19 +352,19 @@ Namespace Validacoes
         Function ValidarTodasUFs(mdfe As ManifestoEletronicoInfo, resultado As ResultadoExecucao) As Boolean
             Dim valido As Boolean = True
 
-            If Fiscal.MDFe.Utils.MDFeUtil.ConverteUF(mdfe.UFDescarregamento_me) = Fiscal.MDFe.Utils.UF.NaoDefinido Then
+            If UAU.Fiscal.MDFe.Utils.MDFeUtil.ConverteUF(mdfe.UFDescarregamento_me) = UAU.Fiscal.MDFe.Utils.UF.NaoDefinido Then
                 resultado.AddMensagem("A UF de descarregamento não é válida no MDF-e.")
                 valido = False
             End If
-            If Fiscal.MDFe.Utils.MDFeUtil.ConverteUF(mdfe.UFEmitente_me) = Fiscal.MDFe.Utils.UF.NaoDefinido Then
+            If UAU.Fiscal.MDFe.Utils.MDFeUtil.ConverteUF(mdfe.UFEmitente_me) = UAU.Fiscal.MDFe.Utils.UF.NaoDefinido Then
                 resultado.AddMensagem("A UF do emitente não é válida no MDF-e.")
                 valido = False
             End If
-            If Fiscal.MDFe.Utils.MDFeUtil.ConverteUF(mdfe.UFVeiculo_me) = Fiscal.MDFe.Utils.UF.NaoDefinido Then
+            If UAU.Fiscal.MDFe.Utils.MDFeUtil.ConverteUF(mdfe.UFVeiculo_me) = UAU.Fiscal.MDFe.Utils.UF.NaoDefinido Then
                 resultado.AddMensagem("A UF do veículo não é válida no MDF-e.")
                 valido = False
             End If
-            If Fiscal.MDFe.Utils.MDFeUtil.ConverteUF(mdfe.UFCarregamento_me) = Fiscal.MDFe.Utils.UF.NaoDefinido Then
+            If UAU.Fiscal.MDFe.Utils.MDFeUtil.ConverteUF(mdfe.UFCarregamento_me) = UAU.Fiscal.MDFe.Utils.UF.NaoDefinido Then
                 resultado.AddMensagem("A UF de carregamento não é válida no MDF-e.")
                 valido = False
             End If

@@ -24,11 +24,11 @@ Public Class MedicaoIntegration
     ''' repository. Pending ones go through the rules layer. numero_dias is passed through
     ''' unchanged.
     ''' </summary>
-    Public Function RetornarMedicoes(ByVal Medicao As Integer, Usuario As String, Empresa As Integer, Obra As String, contrato As Integer, departamento As String, cargo As String, limit As Integer, Optional empresaobra As String = "", Optional tipoConsulta As Enumeradores.EnTipoConsultaAprovacao = Enumeradores.EnTipoConsultaAprovacao.Pendentes, Optional numero_dias As Integer = 0) As List(Of MedicaoDTO)
+    Public Function RetornarMedicoes(ByVal Medicao As Integer, Usuario As String, Empresa As Integer, Obra As String, contrato As Integer, departamento As String, cargo As String, limit As Integer, Optional empresaobra As String = "", Optional tipoConsulta As Aprovacao.Enumeradores.EnTipoConsultaAprovacao = Aprovacao.Enumeradores.EnTipoConsultaAprovacao.Pendentes, Optional numero_dias As Integer = 0) As List(Of MedicaoDTO)
 
         ' The approved branch ignores Empresa, Obra, departamento, cargo and limit. It filters
         ' only by Usuario, empresaobra, contrato, Medicao and numero_dias.
-        If tipoConsulta = Enumeradores.EnTipoConsultaAprovacao.Aprovados Then
+        If tipoConsulta = Aprovacao.Enumeradores.EnTipoConsultaAprovacao.Aprovados Then
             Dim regraMedicao As New GerMedicao
             Dim sql As Object = ""
             Dim RetMedicao As New List(Of MedicaoDTO)
@@ -48,14 +48,14 @@ Public Class MedicaoIntegration
 
     End Function
 
-    Private Function ConsultarMedicaoPendente(usuario As String, empresa As Integer, obra As String, contrato As Integer, medicao As Integer, ByVal departamento As String, ByVal cargo As String, Optional ByVal tipoConsulta As Enumeradores.EnTipoConsultaAprovacao = Enumeradores.EnTipoConsultaAprovacao.Pendentes, Optional numero_dias As Integer = 0) As List(Of MedicaoDTO)
+    Private Function ConsultarMedicaoPendente(usuario As String, empresa As Integer, obra As String, contrato As Integer, medicao As Integer, ByVal departamento As String, ByVal cargo As String, Optional ByVal tipoConsulta As Aprovacao.Enumeradores.EnTipoConsultaAprovacao = Aprovacao.Enumeradores.EnTipoConsultaAprovacao.Pendentes, Optional numero_dias As Integer = 0) As List(Of MedicaoDTO)
         Dim regraMedicao As New GerMedicao
 
         Return regraMedicao.RetornarMedicaoPendente(usuario, empresa, obra, contrato, medicao, departamento, cargo, tipoConsulta, numero_dias)
 
     End Function
 
-    Private Function ConsultaMedicoesPendentesPorEmpresaObra(usuario As String, limit As Integer, ByVal departamento As String, ByVal cargo As String, empresaobra As String, contrato As Integer, medicao As Integer, Optional ByVal tipoConsulta As Enumeradores.EnTipoConsultaAprovacao = Enumeradores.EnTipoConsultaAprovacao.Pendentes, Optional numero_dias As Integer = 0) As List(Of MedicaoDTO)
+    Private Function ConsultaMedicoesPendentesPorEmpresaObra(usuario As String, limit As Integer, ByVal departamento As String, ByVal cargo As String, empresaobra As String, contrato As Integer, medicao As Integer, Optional ByVal tipoConsulta As Aprovacao.Enumeradores.EnTipoConsultaAprovacao = Aprovacao.Enumeradores.EnTipoConsultaAprovacao.Pendentes, Optional numero_dias As Integer = 0) As List(Of MedicaoDTO)
         Dim retorno As New List(Of MedicaoDTO)
         Dim regraMedicao As New GerMedicao
 

@@ -3,7 +3,6 @@ using System.Runtime.Serialization;
 
 namespace Talledex.UAU.DocumentosDigitais.DocuSign.Modelos
 {
-    [DataContract]
     public partial class AccountSettingsInformation : IEquatable<AccountSettingsInformation>
     {
         /// <summary>
@@ -13,6 +12,19 @@ namespace Talledex.UAU.DocumentosDigitais.DocuSign.Modelos
         public override bool Equals(object obj)
         {
             return Equals(obj as AccountSettingsInformation);
+        }
+
+        /// <summary>
+        /// The class has no data members: any two instances are equal.
+        /// </summary>
+        public bool Equals(AccountSettingsInformation other)
+        {
+            return other != null;
+        }
+
+        public override int GetHashCode()
+        {
+            return 41;
         }
     }
 }

@@ -71,6 +71,13 @@ Namespace UAU.DAL
             End Set
         End Property
 
+        ''' <summary>The SELECT of every row of the table.</summary>
+        Protected ReadOnly Property SelectSQL() As String
+            Get
+                Return "SELECT * FROM [" & QuerySource & "]"
+            End Get
+        End Property
+
         Public ReadOnly Property Query() As DynamicQuery
             Get
                 If _query Is Nothing Then
@@ -282,10 +289,10 @@ Namespace UAU.DAL
 
         ''' <summary>
         ''' Runs sql in the thread's transaction; the recordset returned holds the rows of its first
-        ''' SELECT, if any, and recordsAffected gets the rows it changed.
+        ''' SELECT, if any, and vntRecordsAffected gets the rows it changed.
         ''' </summary>
-        Public Function ExecuteSql(ByVal sql As String, Optional ByRef parameters As ListDictionary = Nothing, Optional ByVal commandType As UAUADODB.CommandTypeEnum = UAUADODB.CommandTypeEnum.adCmdText, Optional ByRef recordsAffected As Integer = 0) As UAUADODB.Recordset
-            Return Executar(BuildCommand(sql, parameters, commandType), recordsAffected)
+        Public Function ExecuteSql(ByVal sql As String, Optional ByRef parameters As ListDictionary = Nothing, Optional ByVal commandType As UAUADODB.CommandTypeEnum = UAUADODB.CommandTypeEnum.adCmdText, Optional ByRef vntRecordsAffected As Integer = 0) As UAUADODB.Recordset
+            Return Executar(BuildCommand(sql, parameters, commandType), vntRecordsAffected)
         End Function
 
         ''' <summary>ExecuteSql with the parameters as a list of ADODB parameters.</summary>
@@ -548,6 +555,12 @@ Namespace UAU.DAL
         Protected Sub SetDouble(ByVal field As UAUADODB.Field, ByVal value As Double)
             Write(field, value)
         End Sub
+        Protected Function GetSingle(ByVal field As UAUADODB.Field) As Single
+            Return CSng(If(Read(field), 0))
+        End Function
+        Protected Sub SetSingle(ByVal field As UAUADODB.Field, ByVal value As Single)
+            Write(field, value)
+        End Sub
         Protected Function GetDecimal(ByVal field As UAUADODB.Field) As Decimal
             Return CDec(If(Read(field), 0))
         End Function
@@ -607,6 +620,12 @@ Namespace UAU.DAL
         Protected Function SetDoubleAsString(ByVal value As String) As Double
             Return CDbl(value)
         End Function
+        Protected Function GetSingleAsString(ByVal field As UAUADODB.Field) As String
+            Return AsString(field)
+        End Function
+        Protected Function SetSingleAsString(ByVal value As String) As Single
+            Return CSng(value)
+        End Function
         Protected Function GetDecimalAsString(ByVal field As UAUADODB.Field) As String
             Return AsString(field)
         End Function
@@ -651,6 +670,89 @@ Namespace UAU.DAL
         End Function
         Protected Function SetBooleanAsString(ByVal columnName As String, ByVal value As String) As Boolean
             Return SetBooleanAsString(value)
+        End Function
+
+        ' The accessors again, given the column's name instead of its field.
+        Protected Function GetString(ByVal columnName As String) As String
+            Return GetString(DefaultView.Fields(columnName))
+        End Function
+        Protected Sub SetString(ByVal columnName As String, ByVal value As String)
+            SetString(DefaultView.Fields(columnName), value)
+        End Sub
+        Protected Function GetStringAsString(ByVal columnName As String) As String
+            Return GetStringAsString(DefaultView.Fields(columnName))
+        End Function
+        Protected Function GetInteger(ByVal columnName As String) As Integer
+            Return GetInteger(DefaultView.Fields(columnName))
+        End Function
+        Protected Sub SetInteger(ByVal columnName As String, ByVal value As Integer)
+            SetInteger(DefaultView.Fields(columnName), value)
+        End Sub
+        Protected Function GetIntegerAsString(ByVal columnName As String) As String
+            Return GetIntegerAsString(DefaultView.Fields(columnName))
+        End Function
+        Protected Function GetLong(ByVal columnName As String) As Long
+            Return GetLong(DefaultView.Fields(columnName))
+        End Function
+        Protected Sub SetLong(ByVal columnName As String, ByVal value As Long)
+            SetLong(DefaultView.Fields(columnName), value)
+        End Sub
+        Protected Function GetLongAsString(ByVal columnName As String) As String
+            Return GetLongAsString(DefaultView.Fields(columnName))
+        End Function
+        Protected Function GetShort(ByVal columnName As String) As Short
+            Return GetShort(DefaultView.Fields(columnName))
+        End Function
+        Protected Sub SetShort(ByVal columnName As String, ByVal value As Short)
+            SetShort(DefaultView.Fields(columnName), value)
+        End Sub
+        Protected Function GetShortAsString(ByVal columnName As String) As String
+            Return GetShortAsString(DefaultView.Fields(columnName))
+        End Function
+        Protected Function GetByte(ByVal columnName As String) As Byte
+            Return GetByte(DefaultView.Fields(columnName))
+        End Function
+        Protected Sub SetByte(ByVal columnName As String, ByVal value As Byte)
+            SetByte(DefaultView.Fields(columnName), value)
+        End Sub
+        Protected Function GetByteAsString(ByVal columnName As String) As String
+            Return GetByteAsString(DefaultView.Fields(columnName))
+        End Function
+        Protected Function GetDouble(ByVal columnName As String) As Double
+            Return GetDouble(DefaultView.Fields(columnName))
+        End Function
+        Protected Sub SetDouble(ByVal columnName As String, ByVal value As Double)
+            SetDouble(DefaultView.Fields(columnName), value)
+        End Sub
+        Protected Function GetDoubleAsString(ByVal columnName As String) As String
+            Return GetDoubleAsString(DefaultView.Fields(columnName))
+        End Function
+        Protected Function GetDecimal(ByVal columnName As String) As Decimal
+            Return GetDecimal(DefaultView.Fields(columnName))
+        End Function
+        Protected Sub SetDecimal(ByVal columnName As String, ByVal value As Decimal)
+            SetDecimal(DefaultView.Fields(columnName), value)
+        End Sub
+        Protected Function GetDecimalAsString(ByVal columnName As String) As String
+            Return GetDecimalAsString(DefaultView.Fields(columnName))
+        End Function
+        Protected Function GetDateTime(ByVal columnName As String) As DateTime
+            Return GetDateTime(DefaultView.Fields(columnName))
+        End Function
+        Protected Sub SetDateTime(ByVal columnName As String, ByVal value As DateTime)
+            SetDateTime(DefaultView.Fields(columnName), value)
+        End Sub
+        Protected Function GetDateTimeAsString(ByVal columnName As String) As String
+            Return GetDateTimeAsString(DefaultView.Fields(columnName))
+        End Function
+        Protected Function GetBoolean(ByVal columnName As String) As Boolean
+            Return GetBoolean(DefaultView.Fields(columnName))
+        End Function
+        Protected Sub SetBoolean(ByVal columnName As String, ByVal value As Boolean)
+            SetBoolean(DefaultView.Fields(columnName), value)
+        End Sub
+        Protected Function GetBooleanAsString(ByVal columnName As String) As String
+            Return GetBooleanAsString(DefaultView.Fields(columnName))
         End Function
 
 #End Region

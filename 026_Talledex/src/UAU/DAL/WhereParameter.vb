@@ -28,6 +28,10 @@ Namespace UAU.DAL
             Between = 11
             In_ = 12
             NotIn = 13
+            ' No operator given: a join condition compares with "=".
+            None = 0
+            Pass = 0
+            AND_Renamed = 0
             ' Other names of these operators that callers in the table classes and components use.
             Equals = 1
             Equal_ = 1

@@ -24,6 +24,7 @@ using Dradevio.Utils;
 using Talledex.UAU.Cobrancas.Services.Dominios;
 using Talledex.UAU.Cobrancas.Services.Modelos;
 using Talledex.UAU.Cobrancas.Services.Data;
+using Talledex.UAU.Cobranca.Services.Servicos.Itau;
 
 namespace Talledex.UAU.Cobranca.Services.Servicos.Bradesco
 {

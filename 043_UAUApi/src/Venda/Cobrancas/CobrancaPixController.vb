@@ -247,8 +247,8 @@ Namespace Venda.Cobrancas
                     ' are joined with ", ". For ["ab", "c'd"] the argument is 'ab', 'c''d'. Only
                     ' charges the repository finds are checked with the bank, so an unknown TxId
                     ' gets no entry in the response.
-                    Dim dados As List(Of DTOConsulta) = repositorio.ObterDtoConsulta(Of DTOConsulta)($"'{String.Join("', '", request.Select(Function(x) x.TxId?.Replace("'", "''")))}'")
-                    For Each dado As DTOConsulta In dados
+                    Dim dados As List(Of Talledex.UAU.Cobranca.Services.Modelos.DTOConsulta) = repositorio.ObterDtoConsulta(Of Talledex.UAU.Cobranca.Services.Modelos.DTOConsulta)($"'{String.Join("', '", request.Select(Function(x) x.TxId?.Replace("'", "''")))}'")
+                    For Each dado As Talledex.UAU.Cobranca.Services.Modelos.DTOConsulta In dados
                         ' Each charge found is checked with the bank one at a time, and results
                         ' follow the order the repository returned them.
                         Dim resultado As IResultado = servico.ConsultarCobrancaTxId(dado)
@@ -279,8 +279,8 @@ Namespace Venda.Cobrancas
 
                     ' Same quoting as in ConsultarPixStatus, for one TxId. A TxId of o'x becomes
                     ' 'o''x'.
-                    Dim dados As List(Of DTOConsulta) = repositorio.ObterDtoConsulta(Of DTOConsulta)($"'{request.TxId?.Replace("'", "''")}'")
-                    For Each dado As DTOConsulta In dados
+                    Dim dados As List(Of Talledex.UAU.Cobranca.Services.Modelos.DTOConsulta) = repositorio.ObterDtoConsulta(Of Talledex.UAU.Cobranca.Services.Modelos.DTOConsulta)($"'{request.TxId?.Replace("'", "''")}'")
+                    For Each dado As Talledex.UAU.Cobranca.Services.Modelos.DTOConsulta In dados
                         ' Only CRIADA fills the reprint. Any status not listed here leaves retorno
                         ' as it is, and if no row is found, the empty Reimpressao created above is
                         ' returned with OK.

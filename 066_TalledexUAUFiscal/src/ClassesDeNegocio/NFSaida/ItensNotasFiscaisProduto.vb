@@ -537,7 +537,7 @@ Namespace ClassesDeNegocio.NFSaida
             Dim res As New ResultadoExecucao
             Dim resAuxiliar As New ResultadoExecucao
             ' One validator instance is reused for every line.
-            Dim valNota As New Fiscal.Validacoes.ValidacoesNotaFiscal
+            Dim valNota As New UAU.Fiscal.Validacoes.ValidacoesNotaFiscal
             Dim _cfop As New GerCFOP
 
             Dim codigoSituacaoTributariaIBS As Integer = 0

@@ -382,7 +382,7 @@ Namespace ClassesDeNegocio.NFSaida
         ''' </summary>
         Public Function Validar(nFEndereco As List(Of NotaFiscalEnd), nfSaida As ClassesDeNegocio.NFSaida.NotaFiscalSaida) As ResultadoExecucao
             Dim resultadoExecucao As New ResultadoExecucao
-            Dim validacao As New Fiscal.Validacoes.ValidacoesNotaFiscal()
+            Dim validacao As New UAU.Fiscal.Validacoes.ValidacoesNotaFiscal()
             Dim mensagem As New StringBuilder
             Try
 

@@ -767,7 +767,7 @@ Public Class NotaFiscalSaida
         End Try
     End Function
 
-    Public Function BuscarInformacoesLoteNfse(ByVal codEmpresa As Integer, ByVal numNf As Integer) As NotasFiscais
+    Public Function BuscarInformacoesLoteNfse(ByVal codEmpresa As Integer, ByVal numNf As Integer) As Repositorio.NotasFiscais
         Dim objNotaFiscais As New Repositorio.NotasFiscais
         Dim strSql As String
         Try
@@ -903,7 +903,7 @@ Public Class NotaFiscalSaida
         End Try
     End Function
 
-    Public Function BuscarNFSEAdicionais(ByVal codEmpresa As Integer, ByVal numNf As Integer) As NotasFiscais
+    Public Function BuscarNFSEAdicionais(ByVal codEmpresa As Integer, ByVal numNf As Integer) As Repositorio.NotasFiscais
         Dim objNotaFiscais As New Repositorio.NotasFiscais
         Dim strSql As String
         Try
@@ -979,7 +979,7 @@ Public Class NotaFiscalSaida
         End Try
     End Function
 
-    Public Function BuscarDadosNfseSubstituta(ByVal codEmpresa As Integer, ByVal numNf As Integer) As NotasFiscais
+    Public Function BuscarDadosNfseSubstituta(ByVal codEmpresa As Integer, ByVal numNf As Integer) As Repositorio.NotasFiscais
         Dim objNotas As New NotasFiscais
         Dim strSql As String
         Try
@@ -1013,7 +1013,7 @@ Public Class NotaFiscalSaida
         End Try
     End Function
 
-    Public Function BuscarDadosGeraisNF(ByVal codEmpresa As Integer, ByVal strSerie As String, ByVal numNfAux As String, ByVal bytTipoNF As TiposModelosNotasFiscais, ByVal bytNFEletronica As Byte, ByVal NumNf As Integer, bytAmbienteEmissaoNFSe As Byte) As NotasFiscais
+    Public Function BuscarDadosGeraisNF(ByVal codEmpresa As Integer, ByVal strSerie As String, ByVal numNfAux As String, ByVal bytTipoNF As TiposModelosNotasFiscais, ByVal bytNFEletronica As Byte, ByVal NumNf As Integer, bytAmbienteEmissaoNFSe As Byte) As Repositorio.NotasFiscais
         Dim objNotas As New NotasFiscais
         Dim strSql As New Text.StringBuilder
 

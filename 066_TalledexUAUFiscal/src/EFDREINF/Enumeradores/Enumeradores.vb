@@ -90,6 +90,7 @@ Namespace EFDREINF.Enumeradores
         Rejeitado
         Excluido
         Processamento
+        Transmitido_Sem_Retorno
     End Enum
 
     Public Enum EnSituacaoPJ

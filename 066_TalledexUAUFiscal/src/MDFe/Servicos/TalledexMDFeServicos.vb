@@ -238,7 +238,7 @@ Namespace MDFe.Servicos
         ''' </summary>
         Protected Friend Sub ConfiguraWebService(ByRef WsSolicitado As SoapHttpClientProtocol, ByVal tipoComunicacao As TipoComunicacao)
             Try
-                ConfiguracaoWebService.ConfiguraWebService(WsSolicitado, If(EmHomologacao, TipoAmbiente.Homologacao, TipoAmbiente.Producao), tipoComunicacao, CertificadoDigital)
+                ConfiguracaoWebService.ConfiguraWebService(WsSolicitado, If(EmHomologacao, EnTipoAmbiente.Homologacao, EnTipoAmbiente.Producao), tipoComunicacao, CertificadoDigital)
             Catch ex As Exception
                 Throw ex
             End Try

@@ -92,7 +92,7 @@ Namespace NFSe.Importacao
                     ' A supplier field that is not purely numeric has its symbols removed before
                     ' the four leading characters are dropped.
                     If Not IsNumeric(Me.CNPJFornecedorValue) Then
-                        Me.CNPJFornecedorValue = Fiscal.Utilitarios.NFUtilitarios.SomenteAlfaNumericos(Me.CNPJFornecedorValue)
+                        Me.CNPJFornecedorValue = UAU.Fiscal.Utilitarios.NFUtilitarios.SomenteAlfaNumericos(Me.CNPJFornecedorValue)
                     End If
                     ' The 18-character field is zero-padded. For example, "000012345678000190"
                     ' becomes "12345678000190".

@@ -734,9 +734,9 @@ Namespace NFSe.Municipios
 
                 ' CPF maps to 1, CNPJ to 2, and every other inscription type to 3.
                 Select Case Rps.TomadorServicos.TipoInsc
-                    Case Fiscal.ECSocial.eSocial.TipoInscricao.CPF
+                    Case UAU.Fiscal.ECSocial.eSocial.TipoInscricao.CPF
                         Assinatura.Append("1")
-                    Case Fiscal.ECSocial.eSocial.TipoInscricao.CNPJ
+                    Case UAU.Fiscal.ECSocial.eSocial.TipoInscricao.CNPJ
                         Assinatura.Append("2")
                     Case Else
                         Assinatura.Append("3")

@@ -9,7 +9,7 @@ Namespace NFe.Estrutura
 ''' </summary>
 <System.Runtime.InteropServices.ComVisible(False)> _
 Public Class ItensNotaFiscalServicos
-    Private ItemSchema As Fiscal.NFe.Classes.Serializar.TNFeInfNFeDet
+    Private ItemSchema As UAU.Fiscal.NFe.Classes.Serializar.TNFeInfNFeDet
 
     Private Sub CarregarDicionarioTagServicos()
         Dim oDic As DicionarioNotaFiscal = DicionarioNotaFiscal.GetInstanceDicionarioNFe
@@ -93,7 +93,7 @@ Public Class ItensNotaFiscalServicos
     ''' </summary>
     Public Sub New(ByVal rsServicos As UAUADODB.Recordset)
         Try
-            ItemSchema = New Fiscal.NFe.Classes.Serializar.TNFeInfNFeDet
+            ItemSchema = New UAU.Fiscal.NFe.Classes.Serializar.TNFeInfNFeDet
 
             CarregarDicionarioTagServicos()
             CarregarGruposDetalhamentoProduto(rsServicos)
@@ -110,7 +110,7 @@ Public Class ItensNotaFiscalServicos
         End Try
     End Sub
 
-    Public Function RetornaItemNFe() As Fiscal.NFe.Classes.Serializar.TNFeInfNFeDet
+    Public Function RetornaItemNFe() As UAU.Fiscal.NFe.Classes.Serializar.TNFeInfNFeDet
         Return ItemSchema
     End Function
 
@@ -128,7 +128,7 @@ Public Class ItensNotaFiscalServicos
     Private Sub CarregarGrupoImpostoISSQN(ByVal rsConsulta As UAUADODB.Recordset)
         Dim oDicionario As DicionarioNotaFiscal = DicionarioNotaFiscal.GetInstanceDicionarioNFe
         Dim NomeGrupo = "ISSQN"
-        Dim Imposto As Fiscal.NFe.Classes.Serializar.TNFeInfNFeDetImposto
+        Dim Imposto As UAU.Fiscal.NFe.Classes.Serializar.TNFeInfNFeDetImposto
 
         Imposto = ItemSchema.imposto
         oDicionario.CarregarCamposDaTagNFeComDadosDoSistema(NomeGrupo, Imposto.ISSQN, rsConsulta)
@@ -259,7 +259,7 @@ Public Class ItensNotaFiscalServicos
             If CBool(rsConsulta.Fields("Estrangeiro_nf").Value) Then
                 'TMASAPLI-9278 AJUSTE PARA EMISSÃO DAS TAGS CPAIS E CMUFG QDO CLIENTE ESTRANGEIRO
                 ItemSchema.imposto.ISSQN.cMunFGSpecified = NFUtilitarios.FormatarValorNFe(9999999, "N"c, ItemSchema.imposto.ISSQN.cMunFG, Nothing, False, 2, -1, -1, "yyyy-MM-dd")
-                ItemSchema.imposto.ISSQN.cPaisSpecified = NFUtilitarios.FormatarValorNFe(rsConsulta.Fields("CodNacao_cid").Value, "E"c, ItemSchema.imposto.ISSQN.cPais, GetType(Fiscal.NFe.Classes.Serializar.Tpais), False, 2, -1, -1, "yyyy-MM-dd")
+                ItemSchema.imposto.ISSQN.cPaisSpecified = NFUtilitarios.FormatarValorNFe(rsConsulta.Fields("CodNacao_cid").Value, "E"c, ItemSchema.imposto.ISSQN.cPais, GetType(UAU.Fiscal.NFe.Classes.Serializar.Tpais), False, 2, -1, -1, "yyyy-MM-dd")
             End If
 
             ' Freight, insurance and other charges are always sent as the literal "0.00", whatever
@@ -268,7 +268,7 @@ Public Class ItensNotaFiscalServicos
             ItemSchema.prod.vSeg = "0.00"
             ItemSchema.prod.vOutro = "0.00"
             'Preenche a tag indTot para que o xml possa ser carregado no sistema de destino.
-            ItemSchema.prod.indTot = Fiscal.NFe.Classes.Serializar.TNFeInfNFeDetProdIndTot.ProdIndTot_1
+            ItemSchema.prod.indTot = UAU.Fiscal.NFe.Classes.Serializar.TNFeInfNFeDetProdIndTot.ProdIndTot_1
             ItemSchema.prod.indTotSpecified = True
         Catch ex As Exception
             Throw

@@ -120,7 +120,7 @@ Namespace EFDREINF.Comunicacao.ServicosEFDReinf
                     rota = "https://pre-reinf.receita.economia.gov.br/recepcao/lotes"
                 End If
 
-                Dim route As ApiMethodRoute = New ApiMethodRoute(Enumeradores.TipoMetodo.POST, Enumeradores.TipoContent.XML, rota)
+                Dim route As ApiMethodRoute = New ApiMethodRoute(Api.Client.Core.Enumeradores.TipoMetodo.POST, Api.Client.Core.Enumeradores.TipoContent.XML, rota)
                 route.HeaderParameter.Add("Accept", "application/xml")
 
                 request.AddValorDefault(lote.OuterXml)
@@ -182,7 +182,7 @@ Namespace EFDREINF.Comunicacao.ServicosEFDReinf
 
                 ' The GET sends no body, so the JSON content type has no effect on the payload.
                 ' The Accept header asks for XML so that the reply can be read as an XmlElement.
-                Dim route As ApiMethodRoute = New ApiMethodRoute(Enumeradores.TipoMetodo.GET, Enumeradores.TipoContent.JSON, rota)
+                Dim route As ApiMethodRoute = New ApiMethodRoute(Api.Client.Core.Enumeradores.TipoMetodo.GET, Api.Client.Core.Enumeradores.TipoContent.JSON, rota)
                 route.HeaderParameter.Add("Accept", "application/xml")
 
                 For Each tipo As SecurityProtocolType In lista

@@ -47,7 +47,7 @@ Namespace EFDREINF.Eventos.Modelo
             Dim msg As String = ""
             Try
                 msg &= vbCrLf
-                msg &= "Evento   : " & Fiscal.EFDREINF.Utils.ReinfUtil.Eventos.GetDescricao(TipoEvento.CodigoEvento) & vbCrLf
+                msg &= "Evento   : " & UAU.Fiscal.EFDREINF.Utils.ReinfUtil.Eventos.GetDescricao(TipoEvento.CodigoEvento) & vbCrLf
                 msg &= vbCrLf
 
                 Return msg

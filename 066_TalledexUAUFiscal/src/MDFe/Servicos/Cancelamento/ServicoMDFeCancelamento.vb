@@ -158,7 +158,7 @@ Public Class ServicoMDFeCancelamento
                 'Gravando protocolo no obspara montar o MDF-e
                 InstanciaTransmissao.InfoManifesto.ObsMDFe_me = "Status de Cancelamento: " & XmlRetorno.infEvento.cStat & vbCrLf & "Mensagem: " & XmlRetorno.infEvento.xMotivo & vbCrLf & "Protocolo: " & XmlRetorno.infEvento.nProt & vbCrLf & "Data: " & DateTime.Parse(XmlRetorno.infEvento.dhRegEvento).ToString("dd/MM/yyyy HH:mm")
                 ' The manifest is marked Cancelado before the event record is written below.
-                gerenciadoraMDFe.PreencherManifestoRecebimento(InstanciaTransmissao.InfoManifesto, Enumeradores.ManifestoEletronicoStatusRetorno.Cancelado, "", "")
+                gerenciadoraMDFe.PreencherManifestoRecebimento(InstanciaTransmissao.InfoManifesto, Enumeradores.EnSituacaoManifesto.Cancelado, "", "")
 
                 'Preenchendo informações para gerar arquivo de cancelamento
                 InstanciaTransmissao.InfoManifesto.IdRegistro_me = XmlRetorno.infEvento.Id

@@ -173,7 +173,7 @@ Public MustInherit Class ServicoMDFeConsulta
             If RetornoConsulta.CodStatus <> 105 Then
 
                 'Salva campos na gridMDFe caso seja diferente de uma observação
-                gerenciadoraMDFe.PreencherManifestoRecebimento(InstanciaTransmissao.InfoManifesto, If(RetornoConsulta.Autorizado, Enumeradores.ManifestoEletronicoStatusRetorno.Autorizado, Enumeradores.ManifestoEletronicoStatusRetorno.Rejeitado), If(RetornoConsulta.Autorizado, RetornoConsulta.ProtocoloAutorizacao, ""), "")
+                gerenciadoraMDFe.PreencherManifestoRecebimento(InstanciaTransmissao.InfoManifesto, If(RetornoConsulta.Autorizado, Enumeradores.EnSituacaoManifesto.Autorizado, Enumeradores.EnSituacaoManifesto.Rejeitado), If(RetornoConsulta.Autorizado, RetornoConsulta.ProtocoloAutorizacao, ""), "")
 
             Else
                 ' For status 105 the manifest status is left as it is. Only the observation with a

@@ -101,7 +101,7 @@ Namespace MDFe.Servicos.envio
                 NotificacaoMDFe.onExecutarAcao("Configurando parâmetros de comunicação como o WebService...")
                 ' The receiving body code is taken from the emitter's UF.
                 InstanciaTransmissao.InfoManifesto.CodigoOrgaoRecepcao_me = InstanciaTransmissao.xx.infMDFe.emit.enderEmit.uf
-                InstanciaTransmissao.InfoManifesto.TipoAmbiente_me = CByte(If(EmHomologacao, TipoAmbiente.Homologacao, TipoAmbiente.Producao))
+                InstanciaTransmissao.InfoManifesto.TipoAmbiente_me = CByte(If(EmHomologacao, EnTipoAmbiente.Homologacao, EnTipoAmbiente.Producao))
                 InstanciaTransmissao.InfoManifesto.XML_me = ultimoXmlEnviar
                 ' Stored before transmission, so a record with the XML exists even when the call
                 ' fails.

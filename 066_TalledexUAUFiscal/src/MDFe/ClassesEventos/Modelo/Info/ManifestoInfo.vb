@@ -46,7 +46,7 @@ Public Class ManifestoInfo
             If (Not IsNothing(GetValue("TipoTransportador_me"))) Then
                 ideEvento.tpTransp = GetValue("TipoTransportador_me")
             Else
-                ideEvento.tpTransp = CType(0, Enumeradores.TTransp)
+                ideEvento.tpTransp = CType(0, Comunicacao.Classes.v3_0_0.Enumeradores.TTransp)
                 ideEvento.tpTranspSpecified = False
             End If
 
@@ -58,10 +58,10 @@ Public Class ManifestoInfo
             ' field and ToString on it throws.
             ideEvento.cMDF = Mid(GetValue("ChaveMDFe_me").ToString, 36, 8)
             ideEvento.cDV = Right(GetValue("ChaveMDFe_me").ToString, 1)
-            ideEvento.modal = Enumeradores.TModalMD.Item1
+            ideEvento.modal = Comunicacao.Classes.v3_0_0.Enumeradores.TModalMD.Item1
             ideEvento.dhEmi = MDFeUtil.FormatarDataHora(GetValue("DataEmis_me"))
-            ideEvento.tpEmis = Enumeradores.TMDFeInfMDFeIdeTpEmis.Item1
-            ideEvento.procEmi = Enumeradores.TMDFeInfMDFeIdeProcEmi.Item0
+            ideEvento.tpEmis = Comunicacao.Classes.v3_0_0.Enumeradores.TMDFeInfMDFeIdeTpEmis.Item1
+            ideEvento.procEmi = Comunicacao.Classes.v3_0_0.Enumeradores.TMDFeInfMDFeIdeProcEmi.Item0
             ideEvento.verProc = _VersaoApp
             ideEvento.UFIni = MDFeUtil.ConverteUFIBGE(GetValue("UFCarregamento_me"))
             ideEvento.UFFim = MDFeUtil.ConverteUFIBGE(GetValue("UFDescarregamento_me"))
