@@ -427,6 +427,10 @@ namespace DevExpress.XtraReports.UI
         public bool Landscape { get; set; }
         public string Version { get; set; }
         public XtraReport MasterReport { get; set; }
+        public string DisplayName { get; set; }
+
+        // Nothing is laid out here, so no row is ever being printed.
+        public object GetCurrentRow() => null;
 
         public void BeginInit() { }
         public void EndInit() { }
