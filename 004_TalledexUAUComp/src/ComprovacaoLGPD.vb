@@ -14,6 +14,14 @@ Public Class LogAuditoriaLgpd
     Dim logLgpd As Talledex.UAU.Seguranca.LGPD.Interfaces.ILogAuditoria = Injector.Clientes.FabricaServicos.CriarInstanciaObjeto(Of Talledex.UAU.Seguranca.LGPD.Interfaces.ILogAuditoria)()
     Dim lgpdUau As Talledex.UAU.Seguranca.LGPD.Interfaces.ILgpdUau = Injector.Clientes.FabricaServicos.CriarInstanciaObjeto(Of Talledex.UAU.Seguranca.LGPD.Interfaces.ILgpdUau)()
 
+    ''' <summary>
+    ''' The action passed as acao to GravarLog, with the numbers of the library's enTipoAcao.
+    ''' </summary>
+    Public Enum TipoAcao As Byte
+        Inclusao = 1
+        Alteracao = 2
+    End Enum
+
     Public Sub GravarLog(acao As Byte, tipoContexto As Integer, codigoPessoa As Integer, origem As String)
         Try
             logLgpd.GravarLog(acao, tipoContexto, codigoPessoa, origem)
@@ -293,7 +301,7 @@ Public Class TipoContexto
 
     Public ReadOnly Property PessoasDependente As Integer
         Get
-            Return Talledex.UAU.Seguranca.LGPD.Logs.ContextoLog.ProspectsDependente.ID
+            Return Talledex.UAU.Seguranca.LGPD.Logs.ContextoLog.PessoasDependente.ID
         End Get
     End Property
 

@@ -382,10 +382,10 @@ Partial Public Class GerAnexo : Implements IDisposable
         ovinc.Query.AddConjunction(WhereParameter.Conj.AND)
 
         ovinc.Query.OpenParenthesis()
-        ' Any status other than Fechada counts as restricting, which is broader than the Aberta
+        ' Any status other than Concluida counts as restricting, which is broader than the Aberta
         ' filter used in ConsultarOcorrenciaVinculoPorRestricao.
         ovinc.Where.Status_ocv.Operator = WhereParameter.Operand.NotEqual
-        ovinc.Where.Status_ocv.Value = EnumStatusOcorrenciaVinculo.Fechada
+        ovinc.Where.Status_ocv.Value = EnumStatusOcorrenciaVinculo.Concluida
         ovinc.Query.CloseParenthesis()
 
         ovinc.Query.AddConjunction(WhereParameter.Conj.AND)

@@ -25,6 +25,7 @@ Partial Public Class GerAnexo
         Arquivos = 4
         Questionario = 8
         Ocorrencia = 16
+        Art = 32
     End Enum
 
     Public Enum TipoValor
@@ -447,7 +448,7 @@ Partial Public Class GerAnexo
 
             ' The configuration has to be loaded before the key, secret, bucket and active flag
             ' are read.
-            configAwsS3.ConsultarConfiguracao()
+            configAwsS3.ConsultarConfiguracao(0)
 
             ' Storage counts as configured only when key, secret and bucket are all non-empty and
             ' the setting is active.
@@ -474,7 +475,7 @@ Partial Public Class GerAnexo
             Dim strSQL As New StringBuilder
             strSQL.AppendLine("SELECT IntegracaoConfig.Valor_intc FROM Integracao ")
             strSQL.AppendLine("INNER JOIN IntegracaoConfig ON IntegracaoConfig.NumInt_intc = Integracao.Num_int ")
-            strSQL.AppendLine($"WHERE Nome_int = '{Integracao.ChavesIntegracao.AnexoLocal}' AND Configuracao_intc = '{configuracao}'")
+            strSQL.AppendLine($"WHERE Nome_int = '{Repositorio.Integracao.ChavesIntegracao.AnexoLocal}' AND Configuracao_intc = '{configuracao}'")
             objConfig.LoadFromSqlRepository(strSQL.ToString())
             ' Only the value "SIM" turns the view off. Any other value, or no row at all, returns
             ' False.

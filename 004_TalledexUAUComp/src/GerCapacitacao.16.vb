@@ -29,7 +29,7 @@ Imports Talledex.UAU.Comp.InterfaceBoleto
 Imports Talledex.UAU.BoletoRegistroOnLine.Interface
 	
 Partial Public Class GerCapacitacao
-	Inherits GerCapacitacao._GerCapacitacao
+	Inherits _GerCapacitacao
 	
 	''' <summary>
 	''' Atualiza o status do funcionário na tabela [CapacitacaoRH] sobre sua situuacao de rescisão e reintegração

@@ -4,7 +4,7 @@ Imports System.Globalization
 Imports System.Text
 
 Partial Public Class GerCapacitacao
-    Inherits GerCapacitacao._GerCapacitacao
+    Inherits _GerCapacitacao
 
     ''' <summary>
     ''' Dados cadastrais do colaborador

@@ -123,6 +123,14 @@ Partial Public Class GerConfiguracoesUAU
     End Function
 
     ''' <summary>
+    ''' Indica se o endereço de cobrança da pessoa fica limitado aos tamanhos do boleto
+    ''' (WLimitaEndereco; sem a configuração, não limita).
+    ''' </summary>
+    Public Function LimitaEndereco() As Boolean
+        Return ConsultarConfigGerais("ConfGeral", "WLimitaEndereco", "Não") = "Sim"
+    End Function
+
+    ''' <summary>
     ''' Casas decimais de quantidade e preço unitário (WQtdeCasasDec e WPreUnitCasasDec).
     ''' </summary>
     Public Function ObterConfiguracaoDeCasasDecimais() As CasaDecimal

@@ -13,7 +13,7 @@ Imports System.Web
 Imports UAU.Utils.Excel.Layouts
 
 Partial Public Class GerCotacao
-	Inherits GerCotacao._GerCotacao
+	Inherits _GerCotacao
 
 #Region "Pedido de Compra"
 

@@ -1727,7 +1727,7 @@ Public Class GerInfoUAU
         Try
             Dim dados As DadosEvento = argumentosEvento
             Select Case dados.TipoEvento
-                Case Enumeradores.TipoEventoInfoUAU.EnviadoComSucessoEmail, Enumeradores.TipoEventoInfoUAU.EnviadoComSucessoSMS
+                Case Enumeradores.TipoEventoInfoUAU.EnvioEmail, Enumeradores.TipoEventoInfoUAU.EnvioSMS
                     objInfoUAUAtendimento = objGerInfoUAU.ConsultarAtendimentoPorAgendamento(dados.CodAgendamento)
                     If objInfoUAUAtendimento.RowCount > 0 Then
                         Dim acGerarAtendimento As New acGerarAtendimento(objInfoUAUAtendimento.GetInfoData)

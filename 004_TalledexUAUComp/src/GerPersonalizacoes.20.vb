@@ -19,7 +19,7 @@ Imports CI = UAU.Comp.Services.Contracts.IntegracaoComerciais
 
 Partial Public Class GerPersonalizacoes
 
-    Inherits GerPersonalizacoes._GerPersonalizacoes
+    Inherits _GerPersonalizacoes
 
     Implements IDisposable
 

@@ -96,7 +96,7 @@ Partial Public Class GerPessoas
         End Sub
 
         Public Sub New(ByVal descricao As String, ByVal nome As String, _
-                        ByVal conteudo As String)
+                        ByVal conteudo As Object)
             Me.Descricao = descricao
             Me.Nome = nome
             Me.Conteudo = conteudo

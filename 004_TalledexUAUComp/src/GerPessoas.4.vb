@@ -297,7 +297,7 @@ Partial Public Class GerPessoas
             'Grava log de auditoria para inserção da pessoa;
             Dim objLogAuditoria = New LogAuditoriaLgpd()
             ' The audit entry is written only after Insert returns without an exception.
-            objLogAuditoria.GravarLog(Talledex.UAU.Seguranca.LGPD.enTipoAcao.Insercao, ContextoUsoLGPD.CadastroPessoa, Info.Cod_pes)
+            objLogAuditoria.GravarLog(Talledex.UAU.Seguranca.LGPD.enTipoAcao.Inclusao, ContextoUsoLGPD.CadastroPessoa, Info.Cod_pes)
 
             Return codigoNovaPessoa
         Catch ex As Exception

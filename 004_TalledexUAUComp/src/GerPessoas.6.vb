@@ -310,7 +310,7 @@ Partial Public Class GerPessoas
             Using objLogAuditoriaLgpd As New LogAuditoriaLgpd
 
 
-                Dim resultCripto As ResultadoExecucao = objLogAuditoriaLgpd.ExisteCriptografiaAtiva(codPes)
+                Dim resultCripto As ResultadoExecucao = objLogAuditoriaLgpd.ExisteCriptografiaAtiva(codPes, 0)
 
                 If resultCripto.Sucesso Then
                     resultado.Sucesso = False

@@ -26,7 +26,7 @@ Imports UAU.Seguranca.Dal.Contracts
 Imports UAU.TeldeLin.Exceptions
 
 Partial Public Class GerPropostaVenda
-    Inherits GerPropostaVenda._GerPropostaVenda
+    Inherits _GerPropostaVenda
     Implements IDisposable
 
 #Region "CDO usado para gerar os boletos para impressão ou registro"

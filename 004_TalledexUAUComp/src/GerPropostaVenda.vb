@@ -6,11 +6,13 @@ Imports Talledex.UAU.Repositorio
 Partial Public Class GerPropostaVenda
     Implements IDisposable
 
+#If False Then
     Public Enum EnumOpcaoConsultaProposta
         Empresa
         EmpObra
         EmpNumProp
     End Enum
+#End If
     Dim _AtualizaPlanoIdx As Dictionary(Of Int32, Boolean)
     Dim _ValorComissaoItem As Dictionary(Of Int32, Double)
 

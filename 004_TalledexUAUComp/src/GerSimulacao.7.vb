@@ -11,7 +11,7 @@ Imports Talledex.UAU.Utils.StrUtils
 Imports Talledex.UAU.DAL.DynamicQuery
 
 Partial Public Class GerSimulacao
-    Inherits GerSimulacao._GerSimulacao
+    Inherits _GerSimulacao
     Implements IDisposable
 
 

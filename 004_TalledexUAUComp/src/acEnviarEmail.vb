@@ -424,7 +424,7 @@ Public Class acEnviarEmail
 
                         'Executa o envio das mensagens
                         LogAgend.AdicionarItem(EnumStatusEvento.Ok, "Inicio do envio dos emails: " & System.DateTime.Now.ToString)
-                        tarefa = Task.Run(Async Function() Await EnviarEmail(New GerInfoUAU(), destinatario, AssuntoEmail, MensagemEmail))
+                        tarefa = Task.Run(Function() EnviarEmail(New GerInfoUAU(), destinatario, AssuntoEmail, MensagemEmail))
                         tarefa.ConfigureAwait(False)
                         Task.WaitAll(tarefa)
 
@@ -485,7 +485,7 @@ Public Class acEnviarEmail
                                      vbNewLine & "<p><b><font size=""1"" face=""Arial""><br/>Nome do Servidor: " & vbNewLine & Now.ToString(System.Environment.MachineName) & "</font></b></p>"
 
                                 LogAgend.AdicionarItem(EnumStatusEvento.Ok, "Inicio do envio para " & DestinatarioItem & ":" & System.DateTime.Now.ToString)
-                                tarefa = Task.Run(Async Function() Await EnviarEmail(New GerInfoUAU(), DestinatarioItem, AssuntoEmail, MensagemEmail))
+                                tarefa = Task.Run(Function() EnviarEmail(New GerInfoUAU(), DestinatarioItem, AssuntoEmail, MensagemEmail))
                                 tarefa.ConfigureAwait(False)
                                 Task.WaitAll(tarefa)
                                 LogAgend.AdicionarItem(EnumStatusEvento.Ok, "Fim do envio para " & DestinatarioItem & ":" & System.DateTime.Now.ToString)
@@ -536,7 +536,7 @@ Public Class acEnviarEmail
 
                             If DestinatarioUnico <> "" Then
                                 LogAgend.AdicionarItem(EnumStatusEvento.Ok, "Inicio do envio para " & DestinatarioUnico & ":" & System.DateTime.Now.ToString)
-                                tarefa = Task.Run(Async Function() Await EnviarEmail(New GerInfoUAU(), DestinatarioUnico, AssuntoEmail, MensagemEmail))
+                                tarefa = Task.Run(Function() EnviarEmail(New GerInfoUAU(), DestinatarioUnico, AssuntoEmail, MensagemEmail))
                                 tarefa.ConfigureAwait(False)
                                 Task.WaitAll(tarefa)
                                 LogAgend.AdicionarItem(EnumStatusEvento.Ok, "Fim do envio para " & DestinatarioUnico & ":" & System.DateTime.Now.ToString)
@@ -574,7 +574,7 @@ Public Class acEnviarEmail
                                     "Nome do Servidor: " & vbNewLine & Now.ToString(System.Environment.MachineName) & "</font></b></p>"
 
                         LogAgend.AdicionarItem(EnumStatusEvento.Ok, "Inicio do envio dos emails" & System.DateTime.Now.ToString)
-                        tarefa = Task.Run(Async Function() Await EnviarEmail(New GerInfoUAU(), _InfoEmail.DestEmail_Imail, AssuntoEmail, MensagemEmail))
+                        tarefa = Task.Run(Function() EnviarEmail(New GerInfoUAU(), _InfoEmail.DestEmail_Imail, AssuntoEmail, MensagemEmail))
                         tarefa.ConfigureAwait(False)
                         Task.WaitAll(tarefa)
                         LogAgend.AdicionarItem(EnumStatusEvento.Ok, "Fim do envio dos emails:" & System.DateTime.Now.ToString)
@@ -610,7 +610,7 @@ Public Class acEnviarEmail
                                     "Nome do Servidor: " & vbNewLine & Now.ToString(System.Environment.MachineName) & "</font></b></p>"
 
                         LogAgend.AdicionarItem(EnumStatusEvento.Ok, "Inicio do envio dos emails" & System.DateTime.Now.ToString)
-                        tarefa = Task.Run(Async Function() Await EnviarEmail(New GerInfoUAU(),
+                        tarefa = Task.Run(Function() EnviarEmail(New GerInfoUAU(),
                             DestinatarioUnico.Trim, AssuntoEmail, MensagemEmail))
                         tarefa.ConfigureAwait(False)
                         Task.WaitAll(tarefa)
@@ -705,7 +705,7 @@ Public Class acEnviarEmail
     Public Sub NotificarOperador(strMensagem As String)
         Try
 
-            Dim tarefa = Task.Run(Async Function() Await EnviarEmail(New GerInfoUAU(), "", "Notificação do InfoUAU",
+            Dim tarefa = Task.Run(Function() EnviarEmail(New GerInfoUAU(), "", "Notificação do InfoUAU",
                                                                     strMensagem.Replace(vbNewLine, "<BR>"),, True))
             tarefa.ConfigureAwait(False)
             Task.WaitAll(tarefa)
@@ -1263,7 +1263,7 @@ Public Class acEnviarEmail
 
 
         Dim contasMatriz = Await clienteOffice365.GetAccountsAsync()
-        Dim contaRemetente As Object = Nothing
+        Dim contaRemetente As String = Nothing
 
         ' The match is trimmed and case-insensitive. If the last cached account does not match,
         ' "Conta não encontrada!" is thrown. An empty cache skips the loop and falls through to

@@ -13,7 +13,7 @@ Public Module ExtensionModule
     ''' <typeparam name="T">Tipo do objeto de retorno.</typeparam>
     ''' <param name="repositorio">IListable</param>
     ''' <returns>Objeto preenchido com dados</returns>
-    <ComVisible(False)>
+    <ComVisible(False), System.Runtime.CompilerServices.Extension()>
     Public Function ToList(Of T)(repositorio As IListable) As List(Of T)
 
         ' Instancia a lista que será retornada
@@ -59,7 +59,7 @@ Public Module ExtensionModule
 
     ''' <param name="Query">Consulta SQL</param>
     ''' <inheritdoc Cref="ToList(Of T)(IListable)"/>
-    <ComVisible(False)>
+    <ComVisible(False), System.Runtime.CompilerServices.Extension()>
     Public Function ToList(Of T)(repositorio As IListable, Query As String) As List(Of T)
         ' An empty Query keeps the records already loaded. In VB a Nothing string also equals
         ' String.Empty, so Nothing skips the reload too.
@@ -117,7 +117,7 @@ Public Module ExtensionModule
     ''' <param name="keyName">Nome do campo do repositório para ser utilizado como chave de seleção</param>
     ''' <param name="valueName">Nome do campo do repositório para ser utilizado como valor de seleção</param>
     ''' <returns>Dicionário preenchido com dados</returns>
-    <ComVisible(False)>
+    <ComVisible(False), System.Runtime.CompilerServices.Extension()>
     Public Function ToDictionary(Of TKey, TValue)(repositorio As IListable, keyName As String, valueName As String) As Dictionary(Of TKey, TValue)
         Try
             Dim retorno As New Dictionary(Of TKey, TValue)
@@ -151,7 +151,7 @@ Public Module ExtensionModule
 
     ''' <param name="Query">Consulta SQL</param>
     ''' <inheritdoc Cref="ToDictionary(Of TKey, TValue)(IListable, String, String)"/>
-    <ComVisible(False)>
+    <ComVisible(False), System.Runtime.CompilerServices.Extension()>
     Public Function ToDictionary(Of TKey, TValue)(repositorio As IListable, keyName As String, valueName As String, Query As String) As Dictionary(Of TKey, TValue)
         ' An empty Query keeps the records already loaded. In VB a Nothing string also equals
         ' String.Empty, so Nothing skips the reload too.
@@ -166,7 +166,7 @@ Public Module ExtensionModule
     ''' <typeparam name="T">Tipo do objeto de retorno.</typeparam>
     ''' <param name="repositorio">IListable</param>
     ''' <returns>Objeto de tipo T preenchido com dados</returns>
-    <ComVisible(False)>
+    <ComVisible(False), System.Runtime.CompilerServices.Extension()>
     Public Function ConvertTo(Of T)(repositorio As IListable) As T
         Dim type = GetType(T)
         ' T needs a parameterless constructor. With no records, this default instance is returned
@@ -190,7 +190,7 @@ Public Module ExtensionModule
 
     ''' <param name="query">Consulta SQL</param>
     ''' <inheritdoc Cref="ConvertTo(Of T)(IListable)"/>
-    <ComVisible(False)>
+    <ComVisible(False), System.Runtime.CompilerServices.Extension()>
     Public Function ConvertTo(Of T)(repositorio As IListable, query As String) As T
         ' Null or empty query keeps the records already loaded.
         If Not [String].IsNullOrEmpty(query) Then

@@ -1298,6 +1298,7 @@ Public MustInherit Class _ModeloNF
 	
 	<ComVisible(False)> _
 	Public Class JoinClause
+		Private _joinparameter As JoinParameter
 	
 	
 		Private _Num_mnf_J As JoinCondition = Nothing

@@ -6752,6 +6752,20 @@ CREATE TABLE [HistoricoRotinasMntBD] (
     [QuebraCompatibilidade_hrmb] TINYINT,
     PRIMARY KEY ([NomeManutencao_hrmb], [NumHvbd_hrmb])
 );
+CREATE TABLE [HistoricoVersoesBD] (
+    [Num_hvbd] INT IDENTITY(1,1),
+    [DataAtualizacao_hvbd] DATETIME,
+    [Modulo_hvbd] VARCHAR(MAX),
+    [VersaoMod_hvbd] VARCHAR(MAX),
+    [Computador_hvbd] VARCHAR(MAX),
+    [VersaoBD_hvbd] VARCHAR(MAX),
+    [UsuarioUAU_hvbd] VARCHAR(MAX),
+    [UsuarioAD_hvbd] VARCHAR(MAX),
+    [VersaoUAU_hvbd] VARCHAR(MAX),
+    [FlagCompativel_hvdb] TINYINT,
+    [StatusExecucao_hvdb] TINYINT,
+    PRIMARY KEY ([Num_hvbd])
+);
 CREATE TABLE [HorarioSemanaFixa] (
     [Num_HorSF] INT IDENTITY(1,1),
     [NumHorTr_HorSF] INT,

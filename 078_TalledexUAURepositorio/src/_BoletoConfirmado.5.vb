@@ -477,12 +477,11 @@ Partial Public MustInherit Class _BoletoConfirmado
     End Class
 
     ''' <summary>
-    ''' ComClass has Visual Basic register this class for COM.
+    ''' This class implements _BoletoConfirmadoColumnNames for COM.
     ''' COM clients therefore see only the members
     ''' declared on _BoletoConfirmadoColumnNames, and a public property added to the class alone is
     ''' invisible to them.
     ''' </summary>
-    <Microsoft.VisualBasic.ComClass()>
     Public Class BoletoConfirmadoColumnNames
         Implements _BoletoConfirmado.BoletoConfirmadoColumnNames._BoletoConfirmadoColumnNames
 
@@ -671,7 +670,7 @@ Partial Public MustInherit Class _BoletoConfirmado
         End Interface
 
         ''' <summary>
-        ''' ComClass and COM activation both need a public constructor with no arguments, because a
+        ''' COM activation needs a public constructor with no arguments, because a
         ''' COM client cannot pass any. Removing it, or adding parameters without keeping this
         ''' overload, stops COM creation.
         ''' </summary>

@@ -21,7 +21,7 @@ Public MustInherit Class _CadastroEmpreendimento
         Dim lstParametros As ListDictionary = Nothing
         ' Passes a Nothing parameter list because the text has no parameters. The table name
         ' is not bracketed here, unlike in the other generated statements.
-        Return Me.LoadFromSql("SELECT * FROM " + Me.QuerySource, lstParametros, UAUADODB.CommandTypeEnum.TEXTO)
+        Return Me.LoadFromSql("SELECT * FROM " + Me.QuerySource, lstParametros, UAUADODB.CommandTypeEnum.adCmdText)
     End Function
     Public Overridable Function LoadByPrimaryKey(ByVal Emp_Empree As Short, ByVal Num_Empree As String) As Boolean
         Dim lstParametros As ListDictionary = New ListDictionary()
@@ -43,7 +43,7 @@ Public MustInherit Class _CadastroEmpreendimento
 
         ' Returns whatever LoadFromSql reports. No exception is raised here when no row
         ' matches the key.
-        Return Me.LoadFromSql(parametros + strWhereCondicao, lstParametros, UAUADODB.CommandTypeEnum.TEXTO)
+        Return Me.LoadFromSql(parametros + strWhereCondicao, lstParametros, UAUADODB.CommandTypeEnum.adCmdText)
     End Function
 
     Private et As CadastroEmpreendimentoColumnNames
@@ -1892,7 +1892,7 @@ Public MustInherit Class _CadastroEmpreendimento
         Dim strInsert As StringBuilder = New StringBuilder()
         Dim strParameterList As StringBuilder = New StringBuilder()
 
-        cmd.CommandType = UAUADODB.CommandTypeEnum.TEXTO
+        cmd.CommandType = UAUADODB.CommandTypeEnum.adCmdText
         ' The parameters must be appended before the loop below reads cmd.Parameters. With an
         ' empty collection the loop produces nothing, and the length cut at the end would be
         ' -1.
@@ -1922,7 +1922,7 @@ Public MustInherit Class _CadastroEmpreendimento
 
     Protected Overrides Function GetUpdateCommand() As Command
         Dim cmd As UAUADODB.Command = New UAUADODB.Command()
-        cmd.CommandType = UAUADODB.CommandTypeEnum.TEXTO
+        cmd.CommandType = UAUADODB.CommandTypeEnum.adCmdText
         Me.CreateParameters(cmd)
 
         ' The update text is built from the same seventeen parameters, in the CreateParameters
@@ -1936,7 +1936,7 @@ Public MustInherit Class _CadastroEmpreendimento
         Dim strDeleteComand = New StringBuilder()
 
         Dim cmd As UAUADODB.Command = New UAUADODB.Command()
-        cmd.CommandType = UAUADODB.CommandTypeEnum.TEXTO
+        cmd.CommandType = UAUADODB.CommandTypeEnum.adCmdText
 
         ' Only the two key parameters are appended, in the same order as in LoadByPrimaryKey.
         ' The declaration text from CriaDeclaracaoParametros comes first, and the DELETE with

@@ -1625,6 +1625,8 @@ Partial Public Class _CessaoRecebiveisGrupoCobrancaObra
 
     REM Classe que dá acesso às condições de junção (JOIN) desta tabela
     <System.Runtime.InteropServices.ComVisible(False)> Public Class JoinClause
+        Private _joinparameter As JoinParameter
+        Private _tearOff As TearOffJoinParameter
 
         REM Construtor
         Public Sub New(ByVal JParameter As JoinParameter)

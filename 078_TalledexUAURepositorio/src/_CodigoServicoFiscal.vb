@@ -33,7 +33,7 @@ Partial Public MustInherit Class _CodigoServicoFiscal
 		' dictionary instead.
 		Dim parameters As ListDictionary = Nothing
     
-		Return MyBase.LoadFromSql("SELECT * FROM " + Me.QuerySource, parameters, UAUADODB.CommandTypeEnum.Txt)
+		Return MyBase.LoadFromSql("SELECT * FROM " + Me.QuerySource, parameters, UAUADODB.CommandTypeEnum.adCmdText)
 
 	End Function
 
@@ -63,7 +63,7 @@ Partial Public MustInherit Class _CodigoServicoFiscal
 
 		' Appending here completes the dangling "WHERE ". The same dictionary that produced the
 		' declarations goes along with the text.
-		Return MyBase.LoadFromSql(SqlLoadByPrimaryKey + wherePrimaryKey, parameters, UAUADODB.CommandTypeEnum.Txt)
+		Return MyBase.LoadFromSql(SqlLoadByPrimaryKey + wherePrimaryKey, parameters, UAUADODB.CommandTypeEnum.adCmdText)
 
 	End Function
 

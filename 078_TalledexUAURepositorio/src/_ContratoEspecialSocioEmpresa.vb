@@ -25,7 +25,7 @@ Public MustInherit Class _ContratoEspecialSocioEmpresa
 
         Dim parameters As ListDictionary = Nothing
 
-        Return MyBase.LoadFromSql("SELECT * FROM " + Me.QuerySource, parameters, CommandTypeEnum.Text)
+        Return MyBase.LoadFromSql("SELECT * FROM " + Me.QuerySource, parameters, CommandTypeEnum.adCmdText)
     End Function
 
     ''' <summary>
@@ -52,7 +52,7 @@ Public MustInherit Class _ContratoEspecialSocioEmpresa
         ' in the same order. Keep both lists in step if the key changes.
         wherePkPart = MyBase.GetWherePrimaryKey()
 
-        Return MyBase.LoadFromSql(sqlText + wherePkPart, parameters, CommandTypeEnum.Text)
+        Return MyBase.LoadFromSql(sqlText + wherePkPart, parameters, CommandTypeEnum.adCmdText)
     End Function
 
     Private cn As ContratoEspecialSocioEmpresaColumnNames
@@ -1000,7 +1000,7 @@ Public MustInherit Class _ContratoEspecialSocioEmpresa
         Dim cmd As Command = New CommandClass()
         Dim cmdText As StringBuilder = New StringBuilder()
         Dim cmdTextValues As StringBuilder = New StringBuilder()
-        cmd.CommandType = CommandTypeEnum.Text
+        cmd.CommandType = CommandTypeEnum.adCmdText
 
         Me.CreateParameters(cmd)
 
@@ -1026,7 +1026,7 @@ Public MustInherit Class _ContratoEspecialSocioEmpresa
     Protected Overrides Function GetUpdateCommand() As UAUADODB.Command
 
         Dim cmd As Command = New CommandClass()
-        cmd.CommandType = CommandTypeEnum.Text
+        cmd.CommandType = CommandTypeEnum.adCmdText
 
 
         Me.CreateParameters(cmd)
@@ -1041,7 +1041,7 @@ Public MustInherit Class _ContratoEspecialSocioEmpresa
     Protected Overrides Function GetDeleteCommand() As UAUADODB.Command
         Dim cmdText As StringBuilder = New StringBuilder()
         Dim cmd As Command = New CommandClass()
-        cmd.CommandType = CommandTypeEnum.Text
+        cmd.CommandType = CommandTypeEnum.adCmdText
 
 
         ' Only the three primary-key parameters are attached, which is all the key predicate

@@ -49,7 +49,7 @@ Partial Public MustInherit Class _ControleComissaoHist
         Get
             ' The null test comes before any conversion, so a null column is never passed to
             ' GetIntegerAsString and always reads as empty text.
-            If Me.IsColumnNull(ControleComissaoHistColumn.NumVenda_ctrc) Then
+            If Me.IsColumnNull(ColumnNames.NumVenda_ctrc) Then
                 Return String.Empty
             Else
                 Return GetIntegerAsString(fields.NumVenda_ctrc)
@@ -60,7 +60,7 @@ Partial Public MustInherit Class _ControleComissaoHist
             ' String.Empty, so assigning Nothing also nulls the column. Text made only of
             ' spaces is not empty and is handed to the conversion helper unchanged.
             If String.Empty = value Then
-                Me.SetColumnNull(ControleComissaoHistColumn.NumVenda_ctrc)
+                Me.SetColumnNull(ColumnNames.NumVenda_ctrc)
             Else
                 ' The value is written through the typed property rather than straight into
                 ' fields, so whatever that property's setter does also applies here.
@@ -71,7 +71,7 @@ Partial Public MustInherit Class _ControleComissaoHist
 
     Public Overridable Property s_CodPes_ctrc() As String
         Get
-            If Me.IsColumnNull(ControleComissaoHistColumn.CodPes_ctrc) Then
+            If Me.IsColumnNull(ColumnNames.CodPes_ctrc) Then
                 Return String.Empty
             Else
                 Return GetIntegerAsString(fields.CodPes_ctrc)
@@ -79,7 +79,7 @@ Partial Public MustInherit Class _ControleComissaoHist
         End Get
         Set(ByVal value As String)
             If String.Empty = value Then
-                Me.SetColumnNull(ControleComissaoHistColumn.CodPes_ctrc)
+                Me.SetColumnNull(ColumnNames.CodPes_ctrc)
             Else
                 Me.CodPes_ctrc = SetIntegerAsString(value)
             End If
@@ -88,7 +88,7 @@ Partial Public MustInherit Class _ControleComissaoHist
 
     Public Overridable Property s_CodCargo_ctrc() As String
         Get
-            If Me.IsColumnNull(ControleComissaoHistColumn.CodCargo_ctrc) Then
+            If Me.IsColumnNull(ColumnNames.CodCargo_ctrc) Then
                 Return String.Empty
             Else
                 ' String column. The text is passed through GetStringAsString only when the
@@ -100,7 +100,7 @@ Partial Public MustInherit Class _ControleComissaoHist
             ' A string column cannot hold an empty string through this property: "" is turned
             ' into null, and reading that null gives "" again.
             If String.Empty = value Then
-                Me.SetColumnNull(ControleComissaoHistColumn.CodCargo_ctrc)
+                Me.SetColumnNull(ColumnNames.CodCargo_ctrc)
             Else
                 Me.CodCargo_ctrc = SetStringAsString(value)
             End If
@@ -109,7 +109,7 @@ Partial Public MustInherit Class _ControleComissaoHist
 
     Public Overridable Property s_ValComissao_ctrc() As String
         Get
-            If Me.IsColumnNull(ControleComissaoHistColumn.ValComissao_ctrc) Then
+            If Me.IsColumnNull(ColumnNames.ValComissao_ctrc) Then
                 Return String.Empty
             Else
                 ' Double column. The text form comes from GetDoubleAsString, and
@@ -120,7 +120,7 @@ Partial Public MustInherit Class _ControleComissaoHist
         End Get
         Set(ByVal value As String)
             If String.Empty = value Then
-                Me.SetColumnNull(ControleComissaoHistColumn.ValComissao_ctrc)
+                Me.SetColumnNull(ColumnNames.ValComissao_ctrc)
             Else
                 Me.ValComissao_ctrc = SetDoubleAsString(value)
             End If
@@ -133,7 +133,7 @@ Partial Public MustInherit Class _ControleComissaoHist
     ''' </summary>
     Public Overridable Property s_DataPgto_ctrc() As String
         Get
-            If Me.IsColumnNull(ControleComissaoHistColumn.DataPgto_ctrc) Then
+            If Me.IsColumnNull(ColumnNames.DataPgto_ctrc) Then
                 Return String.Empty
             Else
                 Return GetDateTimeAsString(fields.DataPgto_ctrc)
@@ -141,7 +141,7 @@ Partial Public MustInherit Class _ControleComissaoHist
         End Get
         Set(ByVal value As String)
             If String.Empty = value Then
-                Me.SetColumnNull(ControleComissaoHistColumn.DataPgto_ctrc)
+                Me.SetColumnNull(ColumnNames.DataPgto_ctrc)
             Else
                 Me.DataPgto_ctrc = SetDateTimeAsString(value)
             End If
@@ -150,7 +150,7 @@ Partial Public MustInherit Class _ControleComissaoHist
 
     Public Overridable Property s_PorcentVenda_ctrc() As String
         Get
-            If Me.IsColumnNull(ControleComissaoHistColumn.PorcentVenda_ctrc) Then
+            If Me.IsColumnNull(ColumnNames.PorcentVenda_ctrc) Then
                 Return String.Empty
             Else
                 Return GetDoubleAsString(fields.PorcentVenda_ctrc)
@@ -158,7 +158,7 @@ Partial Public MustInherit Class _ControleComissaoHist
         End Get
         Set(ByVal value As String)
             If String.Empty = value Then
-                Me.SetColumnNull(ControleComissaoHistColumn.PorcentVenda_ctrc)
+                Me.SetColumnNull(ColumnNames.PorcentVenda_ctrc)
             Else
                 Me.PorcentVenda_ctrc = SetDoubleAsString(value)
             End If
@@ -172,7 +172,7 @@ Partial Public MustInherit Class _ControleComissaoHist
     ''' </summary>
     Public Overridable Property s_Status_ctrc() As String
         Get
-            If Me.IsColumnNull(ControleComissaoHistColumn.Status_ctrc) Then
+            If Me.IsColumnNull(ColumnNames.Status_ctrc) Then
                 Return String.Empty
             Else
                 Return GetByteAsString(fields.Status_ctrc)
@@ -180,7 +180,7 @@ Partial Public MustInherit Class _ControleComissaoHist
         End Get
         Set(ByVal value As String)
             If String.Empty = value Then
-                Me.SetColumnNull(ControleComissaoHistColumn.Status_ctrc)
+                Me.SetColumnNull(ColumnNames.Status_ctrc)
             Else
                 Me.Status_ctrc = SetByteAsString(value)
             End If
@@ -189,7 +189,7 @@ Partial Public MustInherit Class _ControleComissaoHist
 
     Public Overridable Property s_GerarProcesso_ctrc() As String
         Get
-            If Me.IsColumnNull(ControleComissaoHistColumn.GerarProcesso_ctrc) Then
+            If Me.IsColumnNull(ColumnNames.GerarProcesso_ctrc) Then
                 Return String.Empty
             Else
                 Return GetByteAsString(fields.GerarProcesso_ctrc)
@@ -197,7 +197,7 @@ Partial Public MustInherit Class _ControleComissaoHist
         End Get
         Set(ByVal value As String)
             If String.Empty = value Then
-                Me.SetColumnNull(ControleComissaoHistColumn.GerarProcesso_ctrc)
+                Me.SetColumnNull(ColumnNames.GerarProcesso_ctrc)
             Else
                 Me.GerarProcesso_ctrc = SetByteAsString(value)
             End If
@@ -206,7 +206,7 @@ Partial Public MustInherit Class _ControleComissaoHist
 
     Public Overridable Property s_NumProc_ctrc() As String
         Get
-            If Me.IsColumnNull(ControleComissaoHistColumn.NumProc_ctrc) Then
+            If Me.IsColumnNull(ColumnNames.NumProc_ctrc) Then
                 Return String.Empty
             Else
                 Return GetIntegerAsString(fields.NumProc_ctrc)
@@ -214,7 +214,7 @@ Partial Public MustInherit Class _ControleComissaoHist
         End Get
         Set(ByVal value As String)
             If String.Empty = value Then
-                Me.SetColumnNull(ControleComissaoHistColumn.NumProc_ctrc)
+                Me.SetColumnNull(ColumnNames.NumProc_ctrc)
             Else
                 Me.NumProc_ctrc = SetIntegerAsString(value)
             End If
@@ -223,7 +223,7 @@ Partial Public MustInherit Class _ControleComissaoHist
 
     Public Overridable Property s_DataLiberacao_ctrc() As String
         Get
-            If Me.IsColumnNull(ControleComissaoHistColumn.DataLiberacao_ctrc) Then
+            If Me.IsColumnNull(ColumnNames.DataLiberacao_ctrc) Then
                 Return String.Empty
             Else
                 Return GetDateTimeAsString(fields.DataLiberacao_ctrc)
@@ -231,7 +231,7 @@ Partial Public MustInherit Class _ControleComissaoHist
         End Get
         Set(ByVal value As String)
             If String.Empty = value Then
-                Me.SetColumnNull(ControleComissaoHistColumn.DataLiberacao_ctrc)
+                Me.SetColumnNull(ColumnNames.DataLiberacao_ctrc)
             Else
                 Me.DataLiberacao_ctrc = SetDateTimeAsString(value)
             End If
@@ -240,7 +240,7 @@ Partial Public MustInherit Class _ControleComissaoHist
 
     Public Overridable Property s_UsrPagou_ctrc() As String
         Get
-            If Me.IsColumnNull(ControleComissaoHistColumn.UsrPagou_ctrc) Then
+            If Me.IsColumnNull(ColumnNames.UsrPagou_ctrc) Then
                 Return String.Empty
             Else
                 Return GetStringAsString(fields.UsrPagou_ctrc)
@@ -248,7 +248,7 @@ Partial Public MustInherit Class _ControleComissaoHist
         End Get
         Set(ByVal value As String)
             If String.Empty = value Then
-                Me.SetColumnNull(ControleComissaoHistColumn.UsrPagou_ctrc)
+                Me.SetColumnNull(ColumnNames.UsrPagou_ctrc)
             Else
                 Me.UsrPagou_ctrc = SetStringAsString(value)
             End If
@@ -257,7 +257,7 @@ Partial Public MustInherit Class _ControleComissaoHist
 
     Public Overridable Property s_UsrCancelou_ctrc() As String
         Get
-            If Me.IsColumnNull(ControleComissaoHistColumn.UsrCancelou_ctrc) Then
+            If Me.IsColumnNull(ColumnNames.UsrCancelou_ctrc) Then
                 Return String.Empty
             Else
                 Return GetStringAsString(fields.UsrCancelou_ctrc)
@@ -265,7 +265,7 @@ Partial Public MustInherit Class _ControleComissaoHist
         End Get
         Set(ByVal value As String)
             If String.Empty = value Then
-                Me.SetColumnNull(ControleComissaoHistColumn.UsrCancelou_ctrc)
+                Me.SetColumnNull(ColumnNames.UsrCancelou_ctrc)
             Else
                 Me.UsrCancelou_ctrc = SetStringAsString(value)
             End If
@@ -274,7 +274,7 @@ Partial Public MustInherit Class _ControleComissaoHist
 
     Public Overridable Property s_DataCancelou_ctrc() As String
         Get
-            If Me.IsColumnNull(ControleComissaoHistColumn.DataCancelou_ctrc) Then
+            If Me.IsColumnNull(ColumnNames.DataCancelou_ctrc) Then
                 Return String.Empty
             Else
                 Return GetDateTimeAsString(fields.DataCancelou_ctrc)
@@ -282,7 +282,7 @@ Partial Public MustInherit Class _ControleComissaoHist
         End Get
         Set(ByVal value As String)
             If String.Empty = value Then
-                Me.SetColumnNull(ControleComissaoHistColumn.DataCancelou_ctrc)
+                Me.SetColumnNull(ColumnNames.DataCancelou_ctrc)
             Else
                 Me.DataCancelou_ctrc = SetDateTimeAsString(value)
             End If
@@ -291,7 +291,7 @@ Partial Public MustInherit Class _ControleComissaoHist
 
     Public Overridable Property s_Obs_ctrc() As String
         Get
-            If Me.IsColumnNull(ControleComissaoHistColumn.Obs_ctrc) Then
+            If Me.IsColumnNull(ColumnNames.Obs_ctrc) Then
                 Return String.Empty
             Else
                 Return GetStringAsString(fields.Obs_ctrc)
@@ -299,7 +299,7 @@ Partial Public MustInherit Class _ControleComissaoHist
         End Get
         Set(ByVal value As String)
             If String.Empty = value Then
-                Me.SetColumnNull(ControleComissaoHistColumn.Obs_ctrc)
+                Me.SetColumnNull(ColumnNames.Obs_ctrc)
             Else
                 Me.Obs_ctrc = SetStringAsString(value)
             End If
@@ -308,7 +308,7 @@ Partial Public MustInherit Class _ControleComissaoHist
 
     Public Overridable Property s_Anexos_ctrc() As String
         Get
-            If Me.IsColumnNull(ControleComissaoHistColumn.Anexos_ctrc) Then
+            If Me.IsColumnNull(ColumnNames.Anexos_ctrc) Then
                 Return String.Empty
             Else
                 Return GetByteAsString(fields.Anexos_ctrc)
@@ -316,7 +316,7 @@ Partial Public MustInherit Class _ControleComissaoHist
         End Get
         Set(ByVal value As String)
             If String.Empty = value Then
-                Me.SetColumnNull(ControleComissaoHistColumn.Anexos_ctrc)
+                Me.SetColumnNull(ColumnNames.Anexos_ctrc)
             Else
                 Me.Anexos_ctrc = SetByteAsString(value)
             End If
@@ -329,7 +329,7 @@ Partial Public MustInherit Class _ControleComissaoHist
     ''' </summary>
     Public Overridable Property s_EmpresaProc_ctrc() As String
         Get
-            If Me.IsColumnNull(ControleComissaoHistColumn.EmpresaProc_ctrc) Then
+            If Me.IsColumnNull(ColumnNames.EmpresaProc_ctrc) Then
                 Return String.Empty
             Else
                 Return GetShortAsString(fields.EmpresaProc_ctrc)
@@ -337,7 +337,7 @@ Partial Public MustInherit Class _ControleComissaoHist
         End Get
         Set(ByVal value As String)
             If String.Empty = value Then
-                Me.SetColumnNull(ControleComissaoHistColumn.EmpresaProc_ctrc)
+                Me.SetColumnNull(ColumnNames.EmpresaProc_ctrc)
             Else
                 Me.EmpresaProc_ctrc = SetShortAsString(value)
             End If
@@ -346,7 +346,7 @@ Partial Public MustInherit Class _ControleComissaoHist
 
     Public Overridable Property s_ObraProc_ctrc() As String
         Get
-            If Me.IsColumnNull(ControleComissaoHistColumn.ObraProc_ctrc) Then
+            If Me.IsColumnNull(ColumnNames.ObraProc_ctrc) Then
                 Return String.Empty
             Else
                 Return GetStringAsString(fields.ObraProc_ctrc)
@@ -354,7 +354,7 @@ Partial Public MustInherit Class _ControleComissaoHist
         End Get
         Set(ByVal value As String)
             If String.Empty = value Then
-                Me.SetColumnNull(ControleComissaoHistColumn.ObraProc_ctrc)
+                Me.SetColumnNull(ColumnNames.ObraProc_ctrc)
             Else
                 Me.ObraProc_ctrc = SetStringAsString(value)
             End If
@@ -363,7 +363,7 @@ Partial Public MustInherit Class _ControleComissaoHist
 
     Public Overridable Property s_DataAcrescimo_ctrc() As String
         Get
-            If Me.IsColumnNull(ControleComissaoHistColumn.DataAcrescimo_ctrc) Then
+            If Me.IsColumnNull(ColumnNames.DataAcrescimo_ctrc) Then
                 Return String.Empty
             Else
                 Return GetDateTimeAsString(fields.DataAcrescimo_ctrc)
@@ -371,7 +371,7 @@ Partial Public MustInherit Class _ControleComissaoHist
         End Get
         Set(ByVal value As String)
             If String.Empty = value Then
-                Me.SetColumnNull(ControleComissaoHistColumn.DataAcrescimo_ctrc)
+                Me.SetColumnNull(ColumnNames.DataAcrescimo_ctrc)
             Else
                 Me.DataAcrescimo_ctrc = SetDateTimeAsString(value)
             End If
@@ -380,7 +380,7 @@ Partial Public MustInherit Class _ControleComissaoHist
 
     Public Overridable Property s_UsrAcrescimo_ctrc() As String
         Get
-            If Me.IsColumnNull(ControleComissaoHistColumn.UsrAcrescimo_ctrc) Then
+            If Me.IsColumnNull(ColumnNames.UsrAcrescimo_ctrc) Then
                 Return String.Empty
             Else
                 Return GetStringAsString(fields.UsrAcrescimo_ctrc)
@@ -388,7 +388,7 @@ Partial Public MustInherit Class _ControleComissaoHist
         End Get
         Set(ByVal value As String)
             If String.Empty = value Then
-                Me.SetColumnNull(ControleComissaoHistColumn.UsrAcrescimo_ctrc)
+                Me.SetColumnNull(ColumnNames.UsrAcrescimo_ctrc)
             Else
                 Me.UsrAcrescimo_ctrc = SetStringAsString(value)
             End If
@@ -397,7 +397,7 @@ Partial Public MustInherit Class _ControleComissaoHist
 
     Public Overridable Property s_ValAcrescimo_ctrc() As String
         Get
-            If Me.IsColumnNull(ControleComissaoHistColumn.ValAcrescimo_ctrc) Then
+            If Me.IsColumnNull(ColumnNames.ValAcrescimo_ctrc) Then
                 Return String.Empty
             Else
                 Return GetDoubleAsString(fields.ValAcrescimo_ctrc)
@@ -405,7 +405,7 @@ Partial Public MustInherit Class _ControleComissaoHist
         End Get
         Set(ByVal value As String)
             If String.Empty = value Then
-                Me.SetColumnNull(ControleComissaoHistColumn.ValAcrescimo_ctrc)
+                Me.SetColumnNull(ColumnNames.ValAcrescimo_ctrc)
             Else
                 Me.ValAcrescimo_ctrc = SetDoubleAsString(value)
             End If
@@ -414,7 +414,7 @@ Partial Public MustInherit Class _ControleComissaoHist
 
     Public Overridable Property s_DataDesconto_ctrc() As String
         Get
-            If Me.IsColumnNull(ControleComissaoHistColumn.DataDesconto_ctrc) Then
+            If Me.IsColumnNull(ColumnNames.DataDesconto_ctrc) Then
                 Return String.Empty
             Else
                 Return GetDateTimeAsString(fields.DataDesconto_ctrc)
@@ -422,7 +422,7 @@ Partial Public MustInherit Class _ControleComissaoHist
         End Get
         Set(ByVal value As String)
             If String.Empty = value Then
-                Me.SetColumnNull(ControleComissaoHistColumn.DataDesconto_ctrc)
+                Me.SetColumnNull(ColumnNames.DataDesconto_ctrc)
             Else
                 Me.DataDesconto_ctrc = SetDateTimeAsString(value)
             End If
@@ -431,7 +431,7 @@ Partial Public MustInherit Class _ControleComissaoHist
 
     Public Overridable Property s_UsrDesconto_ctrc() As String
         Get
-            If Me.IsColumnNull(ControleComissaoHistColumn.UsrDesconto_ctrc) Then
+            If Me.IsColumnNull(ColumnNames.UsrDesconto_ctrc) Then
                 Return String.Empty
             Else
                 Return GetStringAsString(fields.UsrDesconto_ctrc)
@@ -439,7 +439,7 @@ Partial Public MustInherit Class _ControleComissaoHist
         End Get
         Set(ByVal value As String)
             If String.Empty = value Then
-                Me.SetColumnNull(ControleComissaoHistColumn.UsrDesconto_ctrc)
+                Me.SetColumnNull(ColumnNames.UsrDesconto_ctrc)
             Else
                 Me.UsrDesconto_ctrc = SetStringAsString(value)
             End If
@@ -448,7 +448,7 @@ Partial Public MustInherit Class _ControleComissaoHist
 
     Public Overridable Property s_ValDesconto_ctrc() As String
         Get
-            If Me.IsColumnNull(ControleComissaoHistColumn.ValDesconto_ctrc) Then
+            If Me.IsColumnNull(ColumnNames.ValDesconto_ctrc) Then
                 Return String.Empty
             Else
                 Return GetDoubleAsString(fields.ValDesconto_ctrc)
@@ -456,7 +456,7 @@ Partial Public MustInherit Class _ControleComissaoHist
         End Get
         Set(ByVal value As String)
             If String.Empty = value Then
-                Me.SetColumnNull(ControleComissaoHistColumn.ValDesconto_ctrc)
+                Me.SetColumnNull(ColumnNames.ValDesconto_ctrc)
             Else
                 Me.ValDesconto_ctrc = SetDoubleAsString(value)
             End If
@@ -465,7 +465,7 @@ Partial Public MustInherit Class _ControleComissaoHist
 
     Public Overridable Property s_PgtoDireto_ctrc() As String
         Get
-            If Me.IsColumnNull(ControleComissaoHistColumn.PgtoDireto_ctrc) Then
+            If Me.IsColumnNull(ColumnNames.PgtoDireto_ctrc) Then
                 Return String.Empty
             Else
                 Return GetByteAsString(fields.PgtoDireto_ctrc)
@@ -473,7 +473,7 @@ Partial Public MustInherit Class _ControleComissaoHist
         End Get
         Set(ByVal value As String)
             If String.Empty = value Then
-                Me.SetColumnNull(ControleComissaoHistColumn.PgtoDireto_ctrc)
+                Me.SetColumnNull(ColumnNames.PgtoDireto_ctrc)
             Else
                 Me.PgtoDireto_ctrc = SetByteAsString(value)
             End If
@@ -482,7 +482,7 @@ Partial Public MustInherit Class _ControleComissaoHist
 
     Public Overridable Property s_TipoLanc_ctrc() As String
         Get
-            If Me.IsColumnNull(ControleComissaoHistColumn.TipoLanc_ctrc) Then
+            If Me.IsColumnNull(ColumnNames.TipoLanc_ctrc) Then
                 Return String.Empty
             Else
                 Return GetByteAsString(fields.TipoLanc_ctrc)
@@ -490,7 +490,7 @@ Partial Public MustInherit Class _ControleComissaoHist
         End Get
         Set(ByVal value As String)
             If String.Empty = value Then
-                Me.SetColumnNull(ControleComissaoHistColumn.TipoLanc_ctrc)
+                Me.SetColumnNull(ColumnNames.TipoLanc_ctrc)
             Else
                 Me.TipoLanc_ctrc = SetByteAsString(value)
             End If
@@ -499,7 +499,7 @@ Partial Public MustInherit Class _ControleComissaoHist
 
     Public Overridable Property s_NumRecibo_ctrc() As String
         Get
-            If Me.IsColumnNull(ControleComissaoHistColumn.NumRecibo_ctrc) Then
+            If Me.IsColumnNull(ColumnNames.NumRecibo_ctrc) Then
                 Return String.Empty
             Else
                 Return GetIntegerAsString(fields.NumRecibo_ctrc)
@@ -507,7 +507,7 @@ Partial Public MustInherit Class _ControleComissaoHist
         End Get
         Set(ByVal value As String)
             If String.Empty = value Then
-                Me.SetColumnNull(ControleComissaoHistColumn.NumRecibo_ctrc)
+                Me.SetColumnNull(ColumnNames.NumRecibo_ctrc)
             Else
                 Me.NumRecibo_ctrc = SetIntegerAsString(value)
             End If
@@ -516,7 +516,7 @@ Partial Public MustInherit Class _ControleComissaoHist
 
     Public Overridable Property s_UsrLiberacao_ctrc() As String
         Get
-            If Me.IsColumnNull(ControleComissaoHistColumn.UsrLiberacao_ctrc) Then
+            If Me.IsColumnNull(ColumnNames.UsrLiberacao_ctrc) Then
                 Return String.Empty
             Else
                 Return GetStringAsString(fields.UsrLiberacao_ctrc)
@@ -524,7 +524,7 @@ Partial Public MustInherit Class _ControleComissaoHist
         End Get
         Set(ByVal value As String)
             If String.Empty = value Then
-                Me.SetColumnNull(ControleComissaoHistColumn.UsrLiberacao_ctrc)
+                Me.SetColumnNull(ColumnNames.UsrLiberacao_ctrc)
             Else
                 Me.UsrLiberacao_ctrc = SetStringAsString(value)
             End If
@@ -533,7 +533,7 @@ Partial Public MustInherit Class _ControleComissaoHist
 
     Public Overridable Property s_EmpresaBanco_ctrc() As String
         Get
-            If Me.IsColumnNull(ControleComissaoHistColumn.EmpresaBanco_ctrc) Then
+            If Me.IsColumnNull(ColumnNames.EmpresaBanco_ctrc) Then
                 Return String.Empty
             Else
                 Return GetShortAsString(fields.EmpresaBanco_ctrc)
@@ -541,7 +541,7 @@ Partial Public MustInherit Class _ControleComissaoHist
         End Get
         Set(ByVal value As String)
             If String.Empty = value Then
-                Me.SetColumnNull(ControleComissaoHistColumn.EmpresaBanco_ctrc)
+                Me.SetColumnNull(ColumnNames.EmpresaBanco_ctrc)
             Else
                 Me.EmpresaBanco_ctrc = SetShortAsString(value)
             End If
@@ -550,7 +550,7 @@ Partial Public MustInherit Class _ControleComissaoHist
 
     Public Overridable Property s_NumeroBanco_ctrc() As String
         Get
-            If Me.IsColumnNull(ControleComissaoHistColumn.NumeroBanco_ctrc) Then
+            If Me.IsColumnNull(ColumnNames.NumeroBanco_ctrc) Then
                 Return String.Empty
             Else
                 Return GetShortAsString(fields.NumeroBanco_ctrc)
@@ -558,7 +558,7 @@ Partial Public MustInherit Class _ControleComissaoHist
         End Get
         Set(ByVal value As String)
             If String.Empty = value Then
-                Me.SetColumnNull(ControleComissaoHistColumn.NumeroBanco_ctrc)
+                Me.SetColumnNull(ColumnNames.NumeroBanco_ctrc)
             Else
                 Me.NumeroBanco_ctrc = SetShortAsString(value)
             End If
@@ -567,7 +567,7 @@ Partial Public MustInherit Class _ControleComissaoHist
 
     Public Overridable Property s_ContaBanco_ctrc() As String
         Get
-            If Me.IsColumnNull(ControleComissaoHistColumn.ContaBanco_ctrc) Then
+            If Me.IsColumnNull(ColumnNames.ContaBanco_ctrc) Then
                 Return String.Empty
             Else
                 Return GetStringAsString(fields.ContaBanco_ctrc)
@@ -575,7 +575,7 @@ Partial Public MustInherit Class _ControleComissaoHist
         End Get
         Set(ByVal value As String)
             If String.Empty = value Then
-                Me.SetColumnNull(ControleComissaoHistColumn.ContaBanco_ctrc)
+                Me.SetColumnNull(ColumnNames.ContaBanco_ctrc)
             Else
                 Me.ContaBanco_ctrc = SetStringAsString(value)
             End If
@@ -584,7 +584,7 @@ Partial Public MustInherit Class _ControleComissaoHist
 
     Public Overridable Property s_DataPrevPgto_ctrc() As String
         Get
-            If Me.IsColumnNull(ControleComissaoHistColumn.DataPrevPgto_ctrc) Then
+            If Me.IsColumnNull(ColumnNames.DataPrevPgto_ctrc) Then
                 Return String.Empty
             Else
                 Return GetDateTimeAsString(fields.DataPrevPgto_ctrc)
@@ -592,7 +592,7 @@ Partial Public MustInherit Class _ControleComissaoHist
         End Get
         Set(ByVal value As String)
             If String.Empty = value Then
-                Me.SetColumnNull(ControleComissaoHistColumn.DataPrevPgto_ctrc)
+                Me.SetColumnNull(ColumnNames.DataPrevPgto_ctrc)
             Else
                 Me.DataPrevPgto_ctrc = SetDateTimeAsString(value)
             End If
@@ -601,7 +601,7 @@ Partial Public MustInherit Class _ControleComissaoHist
 
     Public Overridable Property s_NumParc_ctrc() As String
         Get
-            If Me.IsColumnNull(ControleComissaoHistColumn.NumParc_ctrc) Then
+            If Me.IsColumnNull(ColumnNames.NumParc_ctrc) Then
                 Return String.Empty
             Else
                 Return GetIntegerAsString(fields.NumParc_ctrc)
@@ -609,7 +609,7 @@ Partial Public MustInherit Class _ControleComissaoHist
         End Get
         Set(ByVal value As String)
             If String.Empty = value Then
-                Me.SetColumnNull(ControleComissaoHistColumn.NumParc_ctrc)
+                Me.SetColumnNull(ColumnNames.NumParc_ctrc)
             Else
                 Me.NumParc_ctrc = SetIntegerAsString(value)
             End If
@@ -618,7 +618,7 @@ Partial Public MustInherit Class _ControleComissaoHist
 
     Public Overridable Property s_NumParcGer_ctc() As String
         Get
-            If Me.IsColumnNull(ControleComissaoHistColumn.NumParcGer_ctc) Then
+            If Me.IsColumnNull(ColumnNames.NumParcGer_ctc) Then
                 Return String.Empty
             Else
                 Return GetIntegerAsString(fields.NumParcGer_ctc)
@@ -626,7 +626,7 @@ Partial Public MustInherit Class _ControleComissaoHist
         End Get
         Set(ByVal value As String)
             If String.Empty = value Then
-                Me.SetColumnNull(ControleComissaoHistColumn.NumParcGer_ctc)
+                Me.SetColumnNull(ColumnNames.NumParcGer_ctc)
             Else
                 Me.NumParcGer_ctc = SetIntegerAsString(value)
             End If
@@ -635,7 +635,7 @@ Partial Public MustInherit Class _ControleComissaoHist
 
     Public Overridable Property s_TipoPar_ctc() As String
         Get
-            If Me.IsColumnNull(ControleComissaoHistColumn.TipoPar_ctc) Then
+            If Me.IsColumnNull(ColumnNames.TipoPar_ctc) Then
                 Return String.Empty
             Else
                 Return GetStringAsString(fields.TipoPar_ctc)
@@ -643,7 +643,7 @@ Partial Public MustInherit Class _ControleComissaoHist
         End Get
         Set(ByVal value As String)
             If String.Empty = value Then
-                Me.SetColumnNull(ControleComissaoHistColumn.TipoPar_ctc)
+                Me.SetColumnNull(ColumnNames.TipoPar_ctc)
             Else
                 Me.TipoPar_ctc = SetStringAsString(value)
             End If
@@ -652,7 +652,7 @@ Partial Public MustInherit Class _ControleComissaoHist
 
     Public Overridable Property s_StatusEscritura_ctc() As String
         Get
-            If Me.IsColumnNull(ControleComissaoHistColumn.StatusEscritura_ctc) Then
+            If Me.IsColumnNull(ColumnNames.StatusEscritura_ctc) Then
                 Return String.Empty
             Else
                 Return GetIntegerAsString(fields.StatusEscritura_ctc)
@@ -660,7 +660,7 @@ Partial Public MustInherit Class _ControleComissaoHist
         End Get
         Set(ByVal value As String)
             If String.Empty = value Then
-                Me.SetColumnNull(ControleComissaoHistColumn.StatusEscritura_ctc)
+                Me.SetColumnNull(ColumnNames.StatusEscritura_ctc)
             Else
                 Me.StatusEscritura_ctc = SetIntegerAsString(value)
             End If

@@ -21,7 +21,7 @@ Public MustInherit Class _DepreciacaoContaContabil
 
     Public Function LoadAll() As Boolean
         Dim parameters As ListDictionary = Nothing
-        Return MyBase.LoadFromSql(("SELECT * FROM " + Me.QuerySource), parameters, CommandTypeEnum.Text)
+        Return MyBase.LoadFromSql(("SELECT * FROM " + Me.QuerySource), parameters, CommandTypeEnum.adCmdText)
     End Function
 
     ''' <summary>
@@ -44,7 +44,7 @@ Public MustInherit Class _DepreciacaoContaContabil
             + (Me.QuerySource + ("] WHERE " + whereClause))))
         ' GetWherePrimaryKey supplies the condition on the four key columns.
         whereClause = Me.GetWherePrimaryKey
-        Return MyBase.LoadFromSql((sql + whereClause), parameters, CommandTypeEnum.Text)
+        Return MyBase.LoadFromSql((sql + whereClause), parameters, CommandTypeEnum.adCmdText)
     End Function
 
     ''' <summary>
@@ -260,7 +260,7 @@ Public MustInherit Class _DepreciacaoContaContabil
         Dim strSQL As New StringBuilder
         Dim strValues As New StringBuilder
 
-        cmd.CommandType = CommandTypeEnum.Text
+        cmd.CommandType = CommandTypeEnum.adCmdText
         Me.CreateParameters(cmd)
         ' The column list and the "?" placeholders come from the same loop, so the positional
         ' values always line up with the columns.
@@ -282,7 +282,7 @@ Public MustInherit Class _DepreciacaoContaContabil
 
     Protected Overrides Function GetUpdateCommand() As Command
         Dim cmd As Command = New CommandClass
-        cmd.CommandType = CommandTypeEnum.Text
+        cmd.CommandType = CommandTypeEnum.adCmdText
         Me.CreateParameters(cmd)
         ' The update uses the same six parameters as the insert, and the base builds the
         ' statement text from them.
@@ -293,7 +293,7 @@ Public MustInherit Class _DepreciacaoContaContabil
     Protected Overrides Function GetDeleteCommand() As Command
         Dim strSQL As New StringBuilder
         Dim cmd As Command = New CommandClass
-        cmd.CommandType = CommandTypeEnum.Text
+        cmd.CommandType = CommandTypeEnum.adCmdText
         ' Only the four key parameters are needed. They are declared in front of the DELETE,
         ' and the WHERE clause matches on them.
         cmd.Parameters.Append(_DepreciacaoContaContabil.Parameters.CodDep_depcc)

@@ -34,8 +34,8 @@ Public MustInherit Class _EmpFiscalICMS
 		Dim _WhereString As String = ""
 		' Both key values go into the dictionary. The declaration built from it must cover every
 		' name that GetWherePrimaryKey puts in the predicate.
-		parameters.Add(Parameters.Empresa_efisc, Empresa_efisc)
-		parameters.Add(Parameters.Data_efisc, Data_efisc)
+		parameters.Add(_EmpFiscalICMS.Parameters.Empresa_efisc, Empresa_efisc)
+		parameters.Add(_EmpFiscalICMS.Parameters.Data_efisc, Data_efisc)
 		Dim _SqlStr As String = UAUADODBUtil.CriaDeclaracaoParametros(parameters)
 		' _WhereString is still empty when it is appended here; the primary-key predicate is
 		' fetched on the next line and appended in the Return. The parameter declaration from

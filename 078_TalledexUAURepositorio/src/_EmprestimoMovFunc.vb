@@ -938,7 +938,7 @@ Public MustInherit Class _EmprestimoMovFunc
         Default Public Overloads ReadOnly Property Item(JoinedAlias As String) As JoinClause
             Get
                 If Me.Contains(JoinedAlias) Then
-                    Return New JoinClause(Me(JoinedAlias))
+                    Return New JoinClause(MyBase.Item(JoinedAlias))
                 Else
                     Return Nothing
                 End If

@@ -8,7 +8,7 @@ Inherits SqlClientEntity
 	''' <summary>
 	''' Adicionar um novo EventoConfirmado.
 	''' </summary>
-	Public Shadows Sub AddNew(ByVal objEventoConfirmadoInfo As EventoConfirmadoInfo)
+	Public Overloads Sub AddNew(ByVal objEventoConfirmadoInfo As EventoConfirmadoInfo)
 
 		Try
 			' Validation runs before any lookup or new row, so rejected data leaves the record set

@@ -797,6 +797,7 @@ Public MustInherit Class _EventoREINFRendimentosExternos
 
     <System.Runtime.InteropServices.ComVisible(False)> _
     Public Class JoinClause
+        Private _joinparameter As JoinParameter
         Public Sub New(ByVal JParameter As JoinParameter)
             Me._joinparameter = JParameter
         End Sub

@@ -1301,7 +1301,7 @@ Public MustInherit Class _FluxoCxEstViabilidade
 		Default Public ReadOnly Property JoinBehavior(JoinedAlias As String) As JoinClause
 			Get
 				if Me.Contains(JoinedAlias) then
-					return new JoinClause(Me(JoinedAlias))
+					return new JoinClause(MyBase.Item(JoinedAlias))
 				end if
 				return nothing
 			End Get

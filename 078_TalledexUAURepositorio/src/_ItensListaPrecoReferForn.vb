@@ -2970,7 +2970,7 @@ Public MustInherit Class _ItensListaPrecoReferForn
             Get
 
                 If Me.Contains(JoinedAlias) Then
-                    Return New JoinClause(Me(JoinedAlias))
+                    Return New JoinClause(MyBase.Item(JoinedAlias))
                 Else 
                     Return Nothing
                 End If

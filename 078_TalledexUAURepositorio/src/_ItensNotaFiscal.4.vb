@@ -5,7 +5,10 @@ Imports System.Runtime.InteropServices
 
 
 Imports UAU = Talledex.UAU.DAL
+' The ADODB stand-in declares ADODB itself, naming the same objects as UAUADODB.
+#If False Then
 Imports ADODB = UAUADODB
+#End If
 
 Partial Public MustInherit Class _ItensNotaFiscal
 	Inherits SqlClientEntity

@@ -540,7 +540,7 @@ Partial Public MustInherit Class _ItensNotaFiscalProduto
 
 #End Region
 
-    Partial Public Class MyFields
+    Partial Private Class MyFields
         ''' <summary>
         ''' One Field slot per column, each with a plain get and set. Every slot starts as Nothing,
         ''' and the properties only store and return the reference without checking it.

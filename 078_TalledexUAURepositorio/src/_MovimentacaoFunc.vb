@@ -670,7 +670,6 @@ Public MustInherit Class _MovimentacaoFunc
     ''' This class exposes the column names to COM, while the classes marked ComVisible(False)
     ''' stay hidden from it.
     ''' </summary>
-    <Microsoft.VisualBasic.ComClass()> _
     Public Class MovimentacaoFuncColumnNames
         Implements MovimentacaoFuncColumnNames._MovimentacaoFuncColumnNames
 

@@ -464,7 +464,7 @@ Partial Public MustInherit Class _NotaFiscalEntTotalServico
 		Dim campos As New StringBuilder
 		Dim valores As New StringBuilder
 
-		cmd.CommandType = CommandTypeEnum.Text
+		cmd.CommandType = CommandTypeEnum.adCmdText
 
 		' Parameters must exist before the loop, because both the column list and the
 		' placeholder list are derived from cmd.Parameters.
@@ -493,7 +493,7 @@ Partial Public MustInherit Class _NotaFiscalEntTotalServico
 	Protected Overrides Function GetUpdateCommand() As Command
 
 		Dim cmd As Command = New Command
-		cmd.CommandType = CommandTypeEnum.Text
+		cmd.CommandType = CommandTypeEnum.adCmdText
 		CreateParameters(cmd)
 		' CreateParameters runs first because the statement text is built from the parameter
 		' collection.
@@ -506,7 +506,7 @@ Partial Public MustInherit Class _NotaFiscalEntTotalServico
 	Protected Overrides Function GetDeleteCommand() As Command
 
 		Dim cmd As New Command
-		cmd.CommandType = CommandTypeEnum.Text
+		cmd.CommandType = CommandTypeEnum.adCmdText
 		' Only these two parameters are bound for the delete. Whatever GetWherePrimaryKey
 		' emits has no other values to refer to.
 		cmd.Parameters.Append(Parameters.Empresa_nfets)

@@ -636,7 +636,7 @@ Partial Public MustInherit Class _NotaFiscalTotalProduto
         Dim strColumns As StringBuilder = New StringBuilder()
         Dim strValues As StringBuilder = New StringBuilder()
 
-        cmd.CommandType = CommandTypeEnum.Text
+        cmd.CommandType = CommandTypeEnum.adCmdText
 
         ' This must run before the loop, because the column list is read from the parameters
         ' it appends.
@@ -669,7 +669,7 @@ Partial Public MustInherit Class _NotaFiscalTotalProduto
     ''' </summary>
     Protected Overrides Function GetUpdateCommand() As Command
         Dim cmd As Command = New CommandClass
-        cmd.CommandType = CommandTypeEnum.Text
+        cmd.CommandType = CommandTypeEnum.adCmdText
 
         ' The parameters must exist before GetSQLUpdate reads cmd.Parameters.
         CreateParameters(cmd)
@@ -685,7 +685,7 @@ Partial Public MustInherit Class _NotaFiscalTotalProduto
     Protected Overrides Function GetDeleteCommand() As Command
         Dim strSql As StringBuilder = New StringBuilder
         Dim cmd As Command = New CommandClass
-        cmd.CommandType = CommandTypeEnum.Text
+        cmd.CommandType = CommandTypeEnum.adCmdText
 
         ' The append order here fixes the order of the parameters that the declaration below
         ' is built from.

@@ -750,6 +750,7 @@ End Class
 
     <ComVisible(false)> 
     Public Class JoinClause
+        Private _joinparameter As JoinParameter
 
         Public Sub New(ByVal JParameter As JoinParameter)
             Me._joinparameter = JParameter

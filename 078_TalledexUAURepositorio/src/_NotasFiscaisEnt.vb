@@ -41,13 +41,12 @@ Partial Public MustInherit Class _NotasFiscaisEnt
         ByVal Num_nfe As System.Int32) As Boolean
 
         ' The same dictionary feeds both the parameter declarations and LoadFromSql, so the
-        ' declared names and the values passed always match. Keys come from
-        ' NotasFiscaisEntColumnNames, so renaming a column there changes the parameter names
-        ' too.
+        ' declared names and the values passed always match. The keys are the key columns'
+        ' Parameters, which CriaDeclaracaoParametros declares.
         Dim parameters As System.Collections.Specialized.ListDictionary = New System.Collections.Specialized.ListDictionary _
         From {
-            {NotasFiscaisEntColumnNames.Empresa_nfe, Empresa_nfe},
-            {NotasFiscaisEntColumnNames.Num_nfe, Num_nfe}
+            {_NotasFiscaisEnt.Parameters.Empresa_nfe, Empresa_nfe},
+            {_NotasFiscaisEnt.Parameters.Num_nfe, Num_nfe}
         }
 
         ' String.Join with vbNullString as the separator joins the pieces with nothing between

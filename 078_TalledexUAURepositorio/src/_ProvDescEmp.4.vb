@@ -101,7 +101,7 @@ Partial Public MustInherit Class _ProvDescEmp
         Dim sql As StringBuilder = New StringBuilder
         Dim sqlValues As StringBuilder = New StringBuilder
 
-        cmd.CommandType = CommandTypeEnum.cmdText
+        cmd.CommandType = CommandTypeEnum.adCmdText
 
         Me.CreateParameters(cmd)
         For Each p As Parameter In cmd.Parameters
@@ -122,7 +122,7 @@ Partial Public MustInherit Class _ProvDescEmp
     Protected Overrides Function GetUpdateCommand() As Command
 
         Dim cmd As Command = New Command
-        cmd.CommandType = CommandTypeEnum.cmdText
+        cmd.CommandType = CommandTypeEnum.adCmdText
         Me.CreateParameters(cmd)
         cmd.CommandText = GetSQLUpdate(cmd.Parameters)
         Return cmd
@@ -132,7 +132,7 @@ Partial Public MustInherit Class _ProvDescEmp
     Protected Overrides Function GetDeleteCommand() As Command
         Dim sql As StringBuilder = New StringBuilder()
         Dim cmd As Command = New Command
-        cmd.CommandType = CommandTypeEnum.cmdText
+        cmd.CommandType = CommandTypeEnum.adCmdText
 
         ' The two key parameters are appended in the same order as GetPrimaryKeyFields lists them,
         ' which is the reverse of their order in CreateParameters.

@@ -317,7 +317,7 @@ Public MustInherit Class _TabCodigoESocial
             ''' </summary>
             Public ReadOnly Property Num_tces() As WhereParameter
                 Get
-                    Dim where As WhereParameter = New WhereParameter(ColumnNames.Num_tces, Parameters.Num_tces, WhereParameter.Operand.And)
+                    Dim where As WhereParameter = New WhereParameter(ColumnNames.Num_tces, Parameters.Num_tces, WhereParameter.Operand.Equal)
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
                     Return where
                 End Get
@@ -325,7 +325,7 @@ Public MustInherit Class _TabCodigoESocial
 
             Public ReadOnly Property Tipo_tces() As WhereParameter
                 Get
-                    Dim where As WhereParameter = New WhereParameter(ColumnNames.Tipo_tces, Parameters.Tipo_tces, WhereParameter.Operand.And)
+                    Dim where As WhereParameter = New WhereParameter(ColumnNames.Tipo_tces, Parameters.Tipo_tces, WhereParameter.Operand.Equal)
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
                     Return where
                 End Get
@@ -333,7 +333,7 @@ Public MustInherit Class _TabCodigoESocial
 
             Public ReadOnly Property CodESocial_tces() As WhereParameter
                 Get
-                    Dim where As WhereParameter = New WhereParameter(ColumnNames.CodESocial_tces, Parameters.CodESocial_tces, WhereParameter.Operand.And)
+                    Dim where As WhereParameter = New WhereParameter(ColumnNames.CodESocial_tces, Parameters.CodESocial_tces, WhereParameter.Operand.Equal)
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
                     Return where
                 End Get
@@ -341,7 +341,7 @@ Public MustInherit Class _TabCodigoESocial
 
             Public ReadOnly Property Descricao_tces() As WhereParameter
                 Get
-                    Dim where As WhereParameter = New WhereParameter(ColumnNames.Descricao_tces, Parameters.Descricao_tces, WhereParameter.Operand.And)
+                    Dim where As WhereParameter = New WhereParameter(ColumnNames.Descricao_tces, Parameters.Descricao_tces, WhereParameter.Operand.Equal)
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
                     Return where
                 End Get
@@ -349,7 +349,7 @@ Public MustInherit Class _TabCodigoESocial
 
             Public ReadOnly Property DataAlt_tces() As WhereParameter
                 Get
-                    Dim where As WhereParameter = New WhereParameter(ColumnNames.DataAlt_tces, Parameters.DataAlt_tces, WhereParameter.Operand.And)
+                    Dim where As WhereParameter = New WhereParameter(ColumnNames.DataAlt_tces, Parameters.DataAlt_tces, WhereParameter.Operand.Equal)
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
                     Return where
                 End Get
@@ -357,7 +357,7 @@ Public MustInherit Class _TabCodigoESocial
 
             Public ReadOnly Property UsrAlt_tces() As WhereParameter
                 Get
-                    Dim where As WhereParameter = New WhereParameter(ColumnNames.UsrAlt_tces, Parameters.UsrAlt_tces, WhereParameter.Operand.And)
+                    Dim where As WhereParameter = New WhereParameter(ColumnNames.UsrAlt_tces, Parameters.UsrAlt_tces, WhereParameter.Operand.Equal)
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
                     Return where
                 End Get
@@ -365,7 +365,7 @@ Public MustInherit Class _TabCodigoESocial
 
             Public ReadOnly Property Observacao_tces() As WhereParameter
                 Get
-                    Dim where As WhereParameter = New WhereParameter(ColumnNames.Observacao_tces, Parameters.Observacao_tces, WhereParameter.Operand.And)
+                    Dim where As WhereParameter = New WhereParameter(ColumnNames.Observacao_tces, Parameters.Observacao_tces, WhereParameter.Operand.Equal)
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
                     Return where
                 End Get
@@ -373,7 +373,7 @@ Public MustInherit Class _TabCodigoESocial
 
             Public ReadOnly Property AtInat_tces() As WhereParameter
                 Get
-                    Dim where As WhereParameter = New WhereParameter(ColumnNames.AtInat_tces, Parameters.AtInat_tces, WhereParameter.Operand.And)
+                    Dim where As WhereParameter = New WhereParameter(ColumnNames.AtInat_tces, Parameters.AtInat_tces, WhereParameter.Operand.Equal)
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
                     Return where
                 End Get
@@ -1302,7 +1302,7 @@ Public MustInherit Class _TabCodigoESocial
            If Me._joinparameter.JoinConditions.ContainsKey(key) Then                       
                jc = Me._joinparameter.JoinConditions(key)
            Else
-               jc = New JoinCondition(key, ColumnParameter, "", WhereParameter.Operand.And, False, Nothing, Nothing)
+               jc = New JoinCondition(key, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
                Me._joinparameter.AddJoinCondition(jc)
            End If
            
@@ -1331,7 +1331,7 @@ Public MustInherit Class _TabCodigoESocial
                     If Me._clause.JoinConditions.ContainsKey(_TabCodigoESocial.ColumnNames.Num_tces) Then                        
                         where = Me._clause.JoinConditions(_TabCodigoESocial.ColumnNames.Num_tces)                                                
                     Else
-                        where = New JoinCondition(_TabCodigoESocial.ColumnNames.Num_tces, _TabCodigoESocial.Parameters.Num_tces, "", WhereParameter.Operand.And, False, Nothing, "TabCodigoESocial")
+                        where = New JoinCondition(_TabCodigoESocial.ColumnNames.Num_tces, _TabCodigoESocial.Parameters.Num_tces, "", WhereParameter.Operand.Equal, False, Nothing, "TabCodigoESocial")
                         Me._clause.AddJoinCondition(where)
                     End If
                     
@@ -1346,7 +1346,7 @@ Public MustInherit Class _TabCodigoESocial
                     If Me._clause.JoinConditions.ContainsKey(_TabCodigoESocial.ColumnNames.Tipo_tces) Then                        
                         where = Me._clause.JoinConditions(_TabCodigoESocial.ColumnNames.Tipo_tces)                                                
                     Else
-                        where = New JoinCondition(_TabCodigoESocial.ColumnNames.Tipo_tces, _TabCodigoESocial.Parameters.Tipo_tces, "", WhereParameter.Operand.And, False, Nothing, "TabCodigoESocial")
+                        where = New JoinCondition(_TabCodigoESocial.ColumnNames.Tipo_tces, _TabCodigoESocial.Parameters.Tipo_tces, "", WhereParameter.Operand.Equal, False, Nothing, "TabCodigoESocial")
                         Me._clause.AddJoinCondition(where)
                     End If
                     
@@ -1361,7 +1361,7 @@ Public MustInherit Class _TabCodigoESocial
                     If Me._clause.JoinConditions.ContainsKey(_TabCodigoESocial.ColumnNames.CodESocial_tces) Then                        
                         where = Me._clause.JoinConditions(_TabCodigoESocial.ColumnNames.CodESocial_tces)                                                
                     Else
-                        where = New JoinCondition(_TabCodigoESocial.ColumnNames.CodESocial_tces, _TabCodigoESocial.Parameters.CodESocial_tces, "", WhereParameter.Operand.And, False, Nothing, "TabCodigoESocial")
+                        where = New JoinCondition(_TabCodigoESocial.ColumnNames.CodESocial_tces, _TabCodigoESocial.Parameters.CodESocial_tces, "", WhereParameter.Operand.Equal, False, Nothing, "TabCodigoESocial")
                         Me._clause.AddJoinCondition(where)
                     End If
                     
@@ -1376,7 +1376,7 @@ Public MustInherit Class _TabCodigoESocial
                     If Me._clause.JoinConditions.ContainsKey(_TabCodigoESocial.ColumnNames.Descricao_tces) Then                        
                         where = Me._clause.JoinConditions(_TabCodigoESocial.ColumnNames.Descricao_tces)                                                
                     Else
-                        where = New JoinCondition(_TabCodigoESocial.ColumnNames.Descricao_tces, _TabCodigoESocial.Parameters.Descricao_tces, "", WhereParameter.Operand.And, False, Nothing, "TabCodigoESocial")
+                        where = New JoinCondition(_TabCodigoESocial.ColumnNames.Descricao_tces, _TabCodigoESocial.Parameters.Descricao_tces, "", WhereParameter.Operand.Equal, False, Nothing, "TabCodigoESocial")
                         Me._clause.AddJoinCondition(where)
                     End If
                     
@@ -1391,7 +1391,7 @@ Public MustInherit Class _TabCodigoESocial
                     If Me._clause.JoinConditions.ContainsKey(_TabCodigoESocial.ColumnNames.DataAlt_tces) Then                        
                         where = Me._clause.JoinConditions(_TabCodigoESocial.ColumnNames.DataAlt_tces)                                                
                     Else
-                        where = New JoinCondition(_TabCodigoESocial.ColumnNames.DataAlt_tces, _TabCodigoESocial.Parameters.DataAlt_tces, "", WhereParameter.Operand.And, False, Nothing, "TabCodigoESocial")
+                        where = New JoinCondition(_TabCodigoESocial.ColumnNames.DataAlt_tces, _TabCodigoESocial.Parameters.DataAlt_tces, "", WhereParameter.Operand.Equal, False, Nothing, "TabCodigoESocial")
                         Me._clause.AddJoinCondition(where)
                     End If
                     
@@ -1406,7 +1406,7 @@ Public MustInherit Class _TabCodigoESocial
                     If Me._clause.JoinConditions.ContainsKey(_TabCodigoESocial.ColumnNames.UsrAlt_tces) Then                        
                         where = Me._clause.JoinConditions(_TabCodigoESocial.ColumnNames.UsrAlt_tces)                                                
                     Else
-                        where = New JoinCondition(_TabCodigoESocial.ColumnNames.UsrAlt_tces, _TabCodigoESocial.Parameters.UsrAlt_tces, "", WhereParameter.Operand.And, False, Nothing, "TabCodigoESocial")
+                        where = New JoinCondition(_TabCodigoESocial.ColumnNames.UsrAlt_tces, _TabCodigoESocial.Parameters.UsrAlt_tces, "", WhereParameter.Operand.Equal, False, Nothing, "TabCodigoESocial")
                         Me._clause.AddJoinCondition(where)
                     End If
                     
@@ -1421,7 +1421,7 @@ Public MustInherit Class _TabCodigoESocial
                     If Me._clause.JoinConditions.ContainsKey(_TabCodigoESocial.ColumnNames.Observacao_tces) Then                        
                         where = Me._clause.JoinConditions(_TabCodigoESocial.ColumnNames.Observacao_tces)                                                
                     Else
-                        where = New JoinCondition(_TabCodigoESocial.ColumnNames.Observacao_tces, _TabCodigoESocial.Parameters.Observacao_tces, "", WhereParameter.Operand.And, False, Nothing, "TabCodigoESocial")
+                        where = New JoinCondition(_TabCodigoESocial.ColumnNames.Observacao_tces, _TabCodigoESocial.Parameters.Observacao_tces, "", WhereParameter.Operand.Equal, False, Nothing, "TabCodigoESocial")
                         Me._clause.AddJoinCondition(where)
                     End If
                     
@@ -1436,7 +1436,7 @@ Public MustInherit Class _TabCodigoESocial
                     If Me._clause.JoinConditions.ContainsKey(_TabCodigoESocial.ColumnNames.AtInat_tces) Then                        
                         where = Me._clause.JoinConditions(_TabCodigoESocial.ColumnNames.AtInat_tces)                                                
                     Else
-                        where = New JoinCondition(_TabCodigoESocial.ColumnNames.AtInat_tces, _TabCodigoESocial.Parameters.AtInat_tces, "", WhereParameter.Operand.And, False, Nothing, "TabCodigoESocial")
+                        where = New JoinCondition(_TabCodigoESocial.ColumnNames.AtInat_tces, _TabCodigoESocial.Parameters.AtInat_tces, "", WhereParameter.Operand.Equal, False, Nothing, "TabCodigoESocial")
                         Me._clause.AddJoinCondition(where)
                     End If
                     

@@ -1333,7 +1333,7 @@ Public MustInherit Class _TabOutrasInformacoesNF
 	    Default Public Overloads ReadOnly Property Item( ByVal JoinedAlias As String ) As JoinClause
 		   Get 
 			  If Me.Contains(JoinedAlias) Then
-			     Return New JoinClause(Me(JoinedAlias))
+			     Return New JoinClause(MyBase.Item(JoinedAlias))
 			  Else
 			     Return Nothing			
 			  End If

@@ -1040,6 +1040,7 @@ Public MustInherit Class _VendaClienteHist
 	#Region "Join Clause"
 	<ComVisible(False)>
 	Public Class JoinClause
+		Private _joinparameter As JoinParameter
 
 		Public Sub New(ByVal JParameter As JoinParameter)
 			Me._joinparameter = JParameter

@@ -38,7 +38,7 @@ Partial Public MustInherit Class _Vendas
 		Dim parameters As ListDictionary = Nothing
 
 
-		Return MyBase.LoadFromSql(("SELECT * FROM " + Me.QuerySource), parameters, UAUADODB.CommandTypeEnum.Text)
+		Return MyBase.LoadFromSql(("SELECT * FROM " + Me.QuerySource), parameters, UAUADODB.CommandTypeEnum.adCmdText)
 
 	End Function
 
@@ -77,7 +77,7 @@ Partial Public MustInherit Class _Vendas
 
 		' Final text is the declarations, then SELECT * FROM [Vendas] WHERE, then the primary key
 		' condition from the base class.
-		Return MyBase.LoadFromSql(sql + where, parameters, UAUADODB.CommandTypeEnum.Text)
+		Return MyBase.LoadFromSql(sql + where, parameters, UAUADODB.CommandTypeEnum.adCmdText)
 
 	End Function
 

@@ -1182,6 +1182,8 @@ Public MustInherit Class _VoltaLogExecucao
 
     <System.Runtime.InteropServices.ComVisibleAttribute(false)>
     Public Class JoinClause
+        Private _joinparameter As JoinParameter
+        Private _tearOff As TearOffJoinParameter
 
         ''' <summary>
         ''' Wraps one JoinParameter; all conditions and result columns are stored in that

@@ -1372,7 +1372,7 @@ Public MustInherit Class _VwContab_AdiantamentoLiquido
     ''' Validation runs before the base insert. An invalid object throws ExceptionValoresInvalidos
     ''' and MyBase.Insert is never reached.
     ''' </summary>
-    Public Sub Insert(ByVal objVwContab_AdiantamentoLiquidoInfo As VwContab_AdiantamentoLiquidoInfo)
+    Public Overloads Sub Insert(ByVal objVwContab_AdiantamentoLiquidoInfo As VwContab_AdiantamentoLiquidoInfo)
         Try
             Call ValidaDados(objVwContab_AdiantamentoLiquidoInfo)
 
@@ -1400,7 +1400,7 @@ Public MustInherit Class _VwContab_AdiantamentoLiquido
     ''' <summary>
     ''' Passes a newly created info object, with no values set, to Delete(info).
     ''' </summary>
-    Public Sub Delete()
+    Public Overloads Sub Delete()
         Try
 
             Dim VwContab_AdiantamentoLiquidoInfo As New VwContab_AdiantamentoLiquidoInfo()
@@ -1415,7 +1415,7 @@ Public MustInherit Class _VwContab_AdiantamentoLiquido
     ''' After the base delete, the matching row is also removed from the loaded recordset so that it
     ''' no longer appears in memory.
     ''' </summary>
-    Public Sub Delete(ByVal objVwContab_AdiantamentoLiquidoInfo As VwContab_AdiantamentoLiquidoInfo)
+    Public Overloads Sub Delete(ByVal objVwContab_AdiantamentoLiquidoInfo As VwContab_AdiantamentoLiquidoInfo)
 
 		Dim _VwContab_AdiantamentoLiquido As New VwContab_AdiantamentoLiquido()
 

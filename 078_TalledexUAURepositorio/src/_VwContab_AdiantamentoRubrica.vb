@@ -1952,7 +1952,7 @@ Public MustInherit Class _VwContab_AdiantamentoRubrica
 		''' Validates before the base Insert, so a missing required field raises
 		''' ExceptionValoresInvalidos before this method writes anything.
 		''' </summary>
-		Public Sub Insert(ByVal objVwContab_AdiantamentoRubricaInfo as VwContab_AdiantamentoRubricaInfo)
+		Public Overloads Sub Insert(ByVal objVwContab_AdiantamentoRubricaInfo as VwContab_AdiantamentoRubricaInfo)
 			
 			Try
 				
@@ -1988,7 +1988,7 @@ Public MustInherit Class _VwContab_AdiantamentoRubrica
 		''' Passes a newly created, empty info to Delete(info). No key values from the caller are
 		''' involved.
 		''' </summary>
-		Public Sub Delete()
+		Public Overloads Sub Delete()
 			Try			
 				Dim objVwContab_AdiantamentoRubricaInfo As New VwContab_AdiantamentoRubricaInfo
     			
@@ -2002,7 +2002,7 @@ Public MustInherit Class _VwContab_AdiantamentoRubrica
 		''' <summary>
 		''' Calls the base Delete, then also removes the matching row from the locally loaded set.
 		''' </summary>
-		Public Sub Delete(ByVal objVwContab_AdiantamentoRubricaInfo as VwContab_AdiantamentoRubricaInfo)
+		Public Overloads Sub Delete(ByVal objVwContab_AdiantamentoRubricaInfo as VwContab_AdiantamentoRubricaInfo)
 			Dim objVwContab_AdiantamentoRubrica As New VwContab_AdiantamentoRubrica
     			
 			Try                

@@ -3630,7 +3630,7 @@ Public MustInherit Class _VwContab_CalculoLiquido
 	''' Validates before handing the Info to the base insert, so an Info missing DataFolha,
 	''' TipoFolha or Tipo never reaches the base class.
 	''' </summary>
-	Public Sub Insert(ByVal objVwContab_CalculoLiquidoInfo As VwContab_CalculoLiquidoInfo)
+	Public Overloads Sub Insert(ByVal objVwContab_CalculoLiquidoInfo As VwContab_CalculoLiquidoInfo)
 		Try
 			ValidaDados(objVwContab_CalculoLiquidoInfo)
 			MyBase.Insert(objVwContab_CalculoLiquidoInfo)
@@ -3653,7 +3653,7 @@ Public MustInherit Class _VwContab_CalculoLiquido
 		End Try
 	End Sub	
 	
-	Public Sub Delete()
+	Public Overloads Sub Delete()
 		Try
 			' Delegates with a newly constructed Info object; no value from the current row is
 			' copied into it here.
@@ -3664,7 +3664,7 @@ Public MustInherit Class _VwContab_CalculoLiquido
 		End Try
 	End Sub
 	
-	Public Sub Delete(ByVal objVwContab_CalculoLiquidoInfo As VwContab_CalculoLiquidoInfo)
+	Public Overloads Sub Delete(ByVal objVwContab_CalculoLiquidoInfo As VwContab_CalculoLiquidoInfo)
 		Dim objVwContab_CalculoLiquido As VwContab_CalculoLiquido = New VwContab_CalculoLiquido()
 		Try
 			' The base delete runs first. The block below only removes the matching row from

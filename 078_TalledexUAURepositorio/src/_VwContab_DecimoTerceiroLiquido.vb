@@ -1515,7 +1515,7 @@ Inherits SqlClientEntity
         End Try
     End Sub
     
-    Public Sub Insert(objVwContab_DecimoTerceiroLiquidoInfo As VwContab_DecimoTerceiroLiquidoInfo)
+    Public Overloads Sub Insert(objVwContab_DecimoTerceiroLiquidoInfo As VwContab_DecimoTerceiroLiquidoInfo)
         Try
             ' Validation must pass before the base insert sees the info. A missing required column
             ' stops the call before any command is built.
@@ -1540,7 +1540,7 @@ Inherits SqlClientEntity
         End Try
     End Sub
     
-    Public Sub Delete()
+    Public Overloads Sub Delete()
         Try
             Dim objVwContab_DecimoTerceiroLiquidoInfo As VwContab_DecimoTerceiroLiquidoInfo = New VwContab_DecimoTerceiroLiquidoInfo()
             
@@ -1554,7 +1554,7 @@ Inherits SqlClientEntity
     ''' <summary>
     ''' Deletes through the base class first; the loaded recordset is adjusted only afterwards.
     ''' </summary>
-    Public Sub Delete(objVwContab_DecimoTerceiroLiquidoInfo As VwContab_DecimoTerceiroLiquidoInfo)
+    Public Overloads Sub Delete(objVwContab_DecimoTerceiroLiquidoInfo As VwContab_DecimoTerceiroLiquidoInfo)
         Dim objVwContab_DecimoTerceiroLiquido As VwContab_DecimoTerceiroLiquido = New VwContab_DecimoTerceiroLiquido()
 	
         Try

@@ -2825,7 +2825,7 @@ Public MustInherit Class _VwContab_RescisaoRubrica
 	''' Validation runs before the base insert, so an info missing a required field never
 	''' reaches a database command.
 	''' </summary>
-	Public Sub Insert(ByVal objVwContab_RescisaoRubricaInfo As VwContab_RescisaoRubricaInfo)
+	Public Overloads Sub Insert(ByVal objVwContab_RescisaoRubricaInfo As VwContab_RescisaoRubricaInfo)
 		Try
 			ValidaDados(objVwContab_RescisaoRubricaInfo)
 			MyBase.Insert(objVwContab_RescisaoRubricaInfo)
@@ -2849,7 +2849,7 @@ Public MustInherit Class _VwContab_RescisaoRubrica
 	''' <summary>
 	''' The parameterless overload forwards a newly built info to Delete(info).
 	''' </summary>
-	Public Sub Delete()
+	Public Overloads Sub Delete()
 		Try
 			Dim objVwContab_RescisaoRubricaInfo As New VwContab_RescisaoRubricaInfo()
 			Delete(objVwContab_RescisaoRubricaInfo)
@@ -2862,7 +2862,7 @@ Public MustInherit Class _VwContab_RescisaoRubrica
 	''' The base delete runs first. The loaded rows are then adjusted only when some remain, so
 	''' an empty set skips the local lookup entirely.
 	''' </summary>
-	Public Sub Delete(ByVal objVwContab_RescisaoRubricaInfo As VwContab_RescisaoRubricaInfo)
+	Public Overloads Sub Delete(ByVal objVwContab_RescisaoRubricaInfo As VwContab_RescisaoRubricaInfo)
 		Dim objVwContab_RescisaoRubrica As New VwContab_RescisaoRubrica()
 		Try
 			MyBase.Delete(objVwContab_RescisaoRubricaInfo)

@@ -9,7 +9,7 @@ using System.Reflection;
 
 namespace UAUADODB
 {
-    public class RecordsetClass : ADODB.Recordset
+    public class RecordsetClass : ADODB.Recordset, _Recordset
     {
         private List<DataRow> _view = new List<DataRow>();
         private int _pos;

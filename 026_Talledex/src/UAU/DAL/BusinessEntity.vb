@@ -23,6 +23,7 @@ Namespace UAU.DAL
         Private _query As DynamicQuery
         Private _savedFilter As Object
         Private _savedBookmark As Object
+        Private _notRecommendedConnection As UAUADODB.Connection
 
 #Region "Factory"
 
@@ -95,6 +96,26 @@ Namespace UAU.DAL
                 End If
                 Return _view
             End Get
+        End Property
+
+        ''' <summary>The rows loaded, as the recordset they sit in (DefaultView).</summary>
+        Public ReadOnly Property UAURecordset() As UAUADODB.Recordset
+            Get
+                Return DefaultView
+            End Get
+        End Property
+
+        ''' <summary>
+        ''' A connection of the caller's own that this entity's commands run on instead of the
+        ''' thread's (so outside its transaction); Nothing goes back to the thread's connection.
+        ''' </summary>
+        Public Property NotRecommendedConnection() As UAUADODB.Connection
+            Get
+                Return _notRecommendedConnection
+            End Get
+            Set(ByVal value As UAUADODB.Connection)
+                _notRecommendedConnection = value
+            End Set
         End Property
 
         Public ReadOnly Property GetTablePrimaryKeyFields() As String() Implements IBusinessEntity.GetTablePrimaryKeyFields
@@ -307,7 +328,9 @@ Namespace UAU.DAL
         End Function
 
         Private Function Executar(ByVal cmd As UAUADODB.Command, ByRef recordsAffected As Integer) As UAUADODB.Recordset
-            TransactionMgr.ThreadTransactionMgr().Enlist(cmd, Me)
+            Dim tm As TransactionMgr = TransactionMgr.ThreadTransactionMgr()
+            tm.Enlist(cmd, Me)
+            If tm.ExecuteSQLTimeOut > 0 Then cmd.CommandTimeout = tm.ExecuteSQLTimeOut
             Dim afetados As Object = Nothing
             Dim rs As UAUADODB.Recordset = cmd.Execute(afetados)
             recordsAffected = If(afetados Is Nothing, 0, CInt(afetados))

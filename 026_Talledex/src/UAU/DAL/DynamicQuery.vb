@@ -83,6 +83,19 @@ Namespace UAU.DAL
             AddWhereParemeter(wItem)
         End Sub
 
+        ''' <summary>
+        ''' Adds "column operand expression": column is of the table tableAlias (the entity's table
+        ''' when ""), and expression is SQL text (a column, or the rest of a condition column
+        ''' begins) that goes into the statement as written.
+        ''' </summary>
+        Public Sub AddWhereParemeter(ByVal conj As WhereParameter.Conj, ByVal column As String, ByVal type As SqlDbType, ByVal operand As WhereParameter.Operand, ByVal tableAlias As String, ByVal expression As String)
+            Dim wItem As New WhereParameter(column, UAUADODBUtil.CriaADODBAParameter("@" & column, type, 0), operand)
+            wItem.Conjuction = conj
+            wItem.UseParameter = False
+            wItem.Value = expression
+            AddWhereParemeter(If(String.IsNullOrEmpty(tableAlias), _entity.QuerySource, tableAlias), wItem)
+        End Sub
+
         Public Sub AddConjunction(ByVal conjuction As WhereParameter.Conj)
             _whereItems.Add(conjuction)
         End Sub
@@ -112,6 +125,12 @@ Namespace UAU.DAL
         ''' </summary>
         Public Sub AddResultColumn(ByVal columnName As String, Optional ByVal [alias] As String = "")
             _resultColumns.Add(New KeyValuePair(Of String, String)(columnName, [alias]))
+        End Sub
+
+        ''' <summary>Column of the table (or join alias) tableName; with an alias it comes back under that name.</summary>
+        Public Sub AddResultColumn(ByVal columnName As String, ByVal [alias] As String, ByVal tableName As String)
+            Dim column As String = If(String.IsNullOrEmpty(tableName), QualifyColumn(columnName, ""), "[" & tableName & "].[" & columnName & "]")
+            _resultColumns.Add(New KeyValuePair(Of String, String)(Nothing, If(String.IsNullOrEmpty([alias]), column, column & " AS [" & [alias] & "]")))
         End Sub
 
         Public Sub AddResultExpression(ByVal expression As String, Optional ByVal [alias] As String = "")
@@ -390,6 +409,13 @@ Namespace UAU.DAL
                         names.Add(ValueText(wp, v, params))
                     Next
                     Return column & op & String.Join(", ", names) & ")"
+                Case WhereParameter.Operand.Any_LIKE
+                    Dim patterns As New List(Of String)
+                    For Each v As Object In ListValues(wp.Value)
+                        patterns.Add(column & " LIKE " & ValueText(wp, v, params))
+                    Next
+                    If patterns.Count = 0 Then Return "1 = 0"
+                    Return "(" & String.Join(" OR ", patterns) & ")"
             End Select
             If wp.UseParameter AndAlso (wp.Value Is Nothing OrElse TypeOf wp.Value Is DBNull) Then
                 If wp.Operator = WhereParameter.Operand.Equal Then Return column & " IS NULL"
@@ -484,6 +510,9 @@ Namespace UAU.DAL
                     Case JoinParameter.enumJoinType.FullJoin : sql.Append(" FULL JOIN ")
                     Case JoinParameter.enumJoinType.CrossApply : sql.Append(" CROSS APPLY ") : apply = True
                     Case JoinParameter.enumJoinType.OuterApply : sql.Append(" OUTER APPLY ") : apply = True
+                    Case JoinParameter.enumJoinType.OuterJoin
+                        apply = join.IsExpression
+                        sql.Append(If(apply, " OUTER APPLY ", " LEFT OUTER JOIN "))
                     Case Else : sql.Append(" INNER JOIN ")
                 End Select
                 If join.IsExpression Then

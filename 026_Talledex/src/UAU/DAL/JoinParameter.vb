@@ -27,6 +27,11 @@ Public Class JoinParameter
         '' V.0.3 [05/11/2008] - Declarando os tipos de junção de subqueries
         CrossApply = 5
         OuterApply = 6
+        ''' <summary>
+        ''' Keeps the rows of the main table that have no match: a LEFT OUTER JOIN of a table, an
+        ''' OUTER APPLY of an expression (its SELECT names columns of the tables before it).
+        ''' </summary>
+        OuterJoin = 7
         ' Other names of these joins that callers use.
         Inner = 1
         JoinInner = 1

@@ -42,6 +42,17 @@ Public Class SqlClientEntity
 
 #Region "Load From Sql Implementations"
 
+    ''' <summary>Loads the rows of sql; Recordset then holds them.</summary>
+    Public Function LoadSql(ByVal sql As String) As Boolean
+        Return LoadFromSql(sql)
+    End Function
+
+    Public ReadOnly Property Recordset() As UAUADODB.Recordset
+        Get
+            Return DefaultView
+        End Get
+    End Property
+
     ''' <summary>
     ''' Builds the command for the SQL.
     ''' </summary>

@@ -17,6 +17,7 @@ Namespace UAU.DAL
         Private _connection As UAUADODB.Connection
         Private _nestingCount As Integer = 0
         Private _hasBeenRolledBack As Boolean = False
+        Private _executeSQLTimeOut As Integer = 0
 
         Protected Sub New()
         End Sub
@@ -51,6 +52,18 @@ Namespace UAU.DAL
             Get
                 Return _nestingCount
             End Get
+        End Property
+
+        ''' <summary>
+        ''' Seconds the commands of ExecuteSql may run on this thread; 0 keeps the command's own.
+        ''' </summary>
+        Public Property ExecuteSQLTimeOut() As Integer
+            Get
+                Return _executeSQLTimeOut
+            End Get
+            Set(ByVal value As Integer)
+                _executeSQLTimeOut = value
+            End Set
         End Property
 
         Public ReadOnly Property HasBeenRolledBack() As Boolean
@@ -105,10 +118,15 @@ Namespace UAU.DAL
         End Sub
 
         ''' <summary>
-        ''' Gives the command this thread's connection, so it runs inside the open transaction.
+        ''' Gives the command this thread's connection, so it runs inside the open transaction;
+        ''' an entity given a NotRecommendedConnection runs on that one.
         ''' </summary>
         Public Sub Enlist(ByVal cmd As UAUADODB.Command, ByVal entity As BusinessEntity)
-            cmd.ActiveConnection = Connection()
+            If entity IsNot Nothing AndAlso entity.NotRecommendedConnection IsNot Nothing Then
+                cmd.ActiveConnection = entity.NotRecommendedConnection
+            Else
+                cmd.ActiveConnection = Connection()
+            End If
         End Sub
 
         ''' <summary>

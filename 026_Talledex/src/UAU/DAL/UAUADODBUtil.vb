@@ -1234,6 +1234,11 @@ Public Module UAUADODBUtil
         UAUBD = 1
         UAUSVR = 2
         NaoInformado = 3
+        ' Other names callers give: the path set beside the connection string (UauBDPath), and
+        ' the path of the main web server's UAUSvr.
+        ConnectionString = 1
+        parcelas = 1
+        PrincipalWebServer = 2
     End Enum
 
 

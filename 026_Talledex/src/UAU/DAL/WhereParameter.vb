@@ -98,6 +98,10 @@ Namespace UAU.DAL
             Le = 6
             Less_Than_or_Equal_To = 6
             [Like] = 7
+            ' Other names of LIKE, for a value that begins the column: the callers put the % in it.
+            StartsLike = 7
+            StartLike = 7
+            BeginsLike = 7
             IS_NULL = 9
             IsNull_ = 9
             Nulo = 9
@@ -106,6 +110,7 @@ Namespace UAU.DAL
             IsNot_NULL = 10
             NotNull = 10
             NotNullable = 10
+            DifferentNull = 10
             _Between = 11
             BetweenAnd = 11
             Entre = 11
@@ -119,6 +124,8 @@ Namespace UAU.DAL
             UsarIN_ = 12
             Inside = 12
             NOT_IN_ = 13
+            ' The value lists patterns between commas (as for IN); the column matches LIKE any of them.
+            Any_LIKE = 14
         End Enum
 
         Public Enum Conj

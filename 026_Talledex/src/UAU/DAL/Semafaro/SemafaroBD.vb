@@ -1,7 +1,7 @@
 Imports Talledex.UAU.DAL
 Imports UAUADODB
 
-Namespace Semafaro
+Namespace UAU.DAL.Semafaro
 ''' <summary>
 ''' Manages one single-run lock as a row in SEMAFARO. The row is inserted inside a transaction on
 ''' this instance's own connection and is never committed, so rolling back that transaction (in
@@ -36,6 +36,8 @@ Public Class SemafaroBD
         RetornoCobranca = 13
 
         ContasReceberCalc = 999
+        ' The calculation of the receivable instalments into ContasReceberCalc.
+        SemafaroCalculoProUAUReceberImportadosRecebidosTitulosAbertos = 999
 
 
     End Enum

@@ -1,4 +1,4 @@
-Namespace Semafaro
+Namespace UAU.DAL.Semafaro
 
 ''' <summary>
 ''' Snapshot of one lock row as returned by CarregarDadosSemaforo. usuario, data and estacao are

@@ -1,10 +1,12 @@
+using Talledex.UAU.Cobranca.Services.interfaces.BoletoDigital;
+
 namespace Talledex.UAU.Cobranca.Services.Modelos.BoletoDigital.BtgPactual;
 
 /// <summary>
 /// Payer address in a BTG collection answer, with the fields of the address sent in the request
 /// (IDTOAddressBtg).
 /// </summary>
-public class Address
+public class Address : IDTOAddressBtg
 {
     public string city { get; set; }
     public string state { get; set; }

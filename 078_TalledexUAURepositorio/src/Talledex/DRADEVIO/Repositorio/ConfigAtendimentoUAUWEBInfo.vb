@@ -20,13 +20,13 @@ Public Class ConfigAtendimentoUAUWEBInfo
 	''' <summary>
 	''' These three fields are nullable while their properties are not.
 	''' NumCanalComunicacao_CfgAtdWeb, PermiteAcompanhamento_CfgAtdWeb and
-	''' VisualizaAtendCategDradevioWeb_CfgAtdWeb throw InvalidOperationException on read until
+	''' VisualizaAtendCategUauWeb_CfgAtdWeb throw InvalidOperationException on read until
 	''' assigned.
 	''' </summary>
 	Private _NumCanalComunicacao_CfgAtdWeb As Nullable(of Integer) 
 	Private _PermiteAcompanhamento_CfgAtdWeb As Nullable(of Boolean) 
 	Private _RetorAten_CfgAtdWeb As Boolean 
-	Private _VisualizaAtendCategDradevioWeb_CfgAtdWeb As Nullable(of Boolean) 
+	Private _VisualizaAtendCategUauWeb_CfgAtdWeb As Nullable(of Boolean) 
     #End Region
 
     #Region "Constructors"
@@ -48,7 +48,7 @@ Public Class ConfigAtendimentoUAUWEBInfo
         , ByVal NumCanalComunicacao_CfgAtdWeb As Integer _
         , ByVal PermiteAcompanhamento_CfgAtdWeb As Boolean _
         , ByVal RetorAten_CfgAtdWeb As Boolean _
-        , ByVal VisualizaAtendCategDradevioWeb_CfgAtdWeb As Boolean _
+        , ByVal VisualizaAtendCategUauWeb_CfgAtdWeb As Boolean _
         )
 	MyBase.New()
 		Me.Num_CfgAtdWeb = Num_CfgAtdWeb
@@ -57,7 +57,7 @@ Public Class ConfigAtendimentoUAUWEBInfo
 		Me.NumCanalComunicacao_CfgAtdWeb = NumCanalComunicacao_CfgAtdWeb
 		Me.PermiteAcompanhamento_CfgAtdWeb = PermiteAcompanhamento_CfgAtdWeb
 		Me.RetorAten_CfgAtdWeb = RetorAten_CfgAtdWeb
-		Me.VisualizaAtendCategDradevioWeb_CfgAtdWeb = VisualizaAtendCategDradevioWeb_CfgAtdWeb
+		Me.VisualizaAtendCategUauWeb_CfgAtdWeb = VisualizaAtendCategUauWeb_CfgAtdWeb
     End Sub
     #End Region
 
@@ -118,12 +118,12 @@ Public Class ConfigAtendimentoUAUWEBInfo
 		End Set
 	End Property
 	
-    public Overridable Property VisualizaAtendCategDradevioWeb_CfgAtdWeb As Boolean
+    public Overridable Property VisualizaAtendCategUauWeb_CfgAtdWeb As Boolean
 		Get
-			Return Me._VisualizaAtendCategDradevioWeb_CfgAtdWeb.Value
+			Return Me._VisualizaAtendCategUauWeb_CfgAtdWeb.Value
 		End Get
 		Set(Value As Boolean)
-			Me._VisualizaAtendCategDradevioWeb_CfgAtdWeb = Value
+			Me._VisualizaAtendCategUauWeb_CfgAtdWeb = Value
 		End Set
 	End Property
     #End Region

@@ -1,0 +1,6 @@
+''' <summary>
+''' Base of GerItensPedidos (GerItensPedidos.8.vb, GerItensPedidos_02.vb).
+''' </summary>
+Public Class _GerItensPedidos
+
+End Class

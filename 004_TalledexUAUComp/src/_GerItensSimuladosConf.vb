@@ -1,0 +1,6 @@
+''' <summary>
+''' Base of GerItensSimuladosConf (GerItensSimuladosConf.13.vb).
+''' </summary>
+Public Class _GerItensSimuladosConf
+
+End Class
