@@ -750,6 +750,416 @@ Partial Public MustInherit Class _Boleto
 		Private _CodigoDeBarras_Bol_W As AggregateParameter = Nothing
 		Private _IdUnicoCancelamento_bol_W As AggregateParameter = Nothing
 
+		<System.Runtime.InteropServices.ComVisible(False)> _
+		Public Class TearOffAggregateParameter
+
+			Public Sub New(ByVal clause As AggregateClause)
+				Me._clause = clause
+			End Sub
+
+			Public ReadOnly Property SeuNum_Bol() As AggregateParameter
+				Get
+					Dim parametro As AggregateParameter = New AggregateParameter(ColumnNames.SeuNum_Bol, Parameters.SeuNum_Bol)
+					Me._clause._entity.Query.AddAggregateParameter(parametro)
+					Return parametro
+				End Get
+			End Property
+
+			Public ReadOnly Property Banco_Bol() As AggregateParameter
+				Get
+					Dim parametro As AggregateParameter = New AggregateParameter(ColumnNames.Banco_Bol, Parameters.Banco_Bol)
+					Me._clause._entity.Query.AddAggregateParameter(parametro)
+					Return parametro
+				End Get
+			End Property
+
+			Public ReadOnly Property DataEmis_Bol() As AggregateParameter
+				Get
+					Dim parametro As AggregateParameter = New AggregateParameter(ColumnNames.DataEmis_Bol, Parameters.DataEmis_Bol)
+					Me._clause._entity.Query.AddAggregateParameter(parametro)
+					Return parametro
+				End Get
+			End Property
+
+			Public ReadOnly Property DataGera_Bol() As AggregateParameter
+				Get
+					Dim parametro As AggregateParameter = New AggregateParameter(ColumnNames.DataGera_Bol, Parameters.DataGera_Bol)
+					Me._clause._entity.Query.AddAggregateParameter(parametro)
+					Return parametro
+				End Get
+			End Property
+
+			Public ReadOnly Property NumArq_Bol() As AggregateParameter
+				Get
+					Dim parametro As AggregateParameter = New AggregateParameter(ColumnNames.NumArq_Bol, Parameters.NumArq_Bol)
+					Me._clause._entity.Query.AddAggregateParameter(parametro)
+					Return parametro
+				End Get
+			End Property
+
+			Public ReadOnly Property LocalPgto_Bol() As AggregateParameter
+				Get
+					Dim parametro As AggregateParameter = New AggregateParameter(ColumnNames.LocalPgto_Bol, Parameters.LocalPgto_Bol)
+					Me._clause._entity.Query.AddAggregateParameter(parametro)
+					Return parametro
+				End Get
+			End Property
+
+			Public ReadOnly Property NumDoc_Bol() As AggregateParameter
+				Get
+					Dim parametro As AggregateParameter = New AggregateParameter(ColumnNames.NumDoc_Bol, Parameters.NumDoc_Bol)
+					Me._clause._entity.Query.AddAggregateParameter(parametro)
+					Return parametro
+				End Get
+			End Property
+
+			Public ReadOnly Property Aceite_Bol() As AggregateParameter
+				Get
+					Dim parametro As AggregateParameter = New AggregateParameter(ColumnNames.Aceite_Bol, Parameters.Aceite_Bol)
+					Me._clause._entity.Query.AddAggregateParameter(parametro)
+					Return parametro
+				End Get
+			End Property
+
+			Public ReadOnly Property Especie_Bol() As AggregateParameter
+				Get
+					Dim parametro As AggregateParameter = New AggregateParameter(ColumnNames.Especie_Bol, Parameters.Especie_Bol)
+					Me._clause._entity.Query.AddAggregateParameter(parametro)
+					Return parametro
+				End Get
+			End Property
+
+			Public ReadOnly Property Carteira_Bol() As AggregateParameter
+				Get
+					Dim parametro As AggregateParameter = New AggregateParameter(ColumnNames.Carteira_Bol, Parameters.Carteira_Bol)
+					Me._clause._entity.Query.AddAggregateParameter(parametro)
+					Return parametro
+				End Get
+			End Property
+
+			Public ReadOnly Property EspecieDoc_Bol() As AggregateParameter
+				Get
+					Dim parametro As AggregateParameter = New AggregateParameter(ColumnNames.EspecieDoc_Bol, Parameters.EspecieDoc_Bol)
+					Me._clause._entity.Query.AddAggregateParameter(parametro)
+					Return parametro
+				End Get
+			End Property
+
+			Public ReadOnly Property AgCodCed_Bol() As AggregateParameter
+				Get
+					Dim parametro As AggregateParameter = New AggregateParameter(ColumnNames.AgCodCed_Bol, Parameters.AgCodCed_Bol)
+					Me._clause._entity.Query.AddAggregateParameter(parametro)
+					Return parametro
+				End Get
+			End Property
+
+			Public ReadOnly Property NossoNum_Bol() As AggregateParameter
+				Get
+					Dim parametro As AggregateParameter = New AggregateParameter(ColumnNames.NossoNum_Bol, Parameters.NossoNum_Bol)
+					Me._clause._entity.Query.AddAggregateParameter(parametro)
+					Return parametro
+				End Get
+			End Property
+
+			Public ReadOnly Property ValDesconto_Bol() As AggregateParameter
+				Get
+					Dim parametro As AggregateParameter = New AggregateParameter(ColumnNames.ValDesconto_Bol, Parameters.ValDesconto_Bol)
+					Me._clause._entity.Query.AddAggregateParameter(parametro)
+					Return parametro
+				End Get
+			End Property
+
+			Public ReadOnly Property ValDeducao_Bol() As AggregateParameter
+				Get
+					Dim parametro As AggregateParameter = New AggregateParameter(ColumnNames.ValDeducao_Bol, Parameters.ValDeducao_Bol)
+					Me._clause._entity.Query.AddAggregateParameter(parametro)
+					Return parametro
+				End Get
+			End Property
+
+			Public ReadOnly Property ValMoraMulta_Bol() As AggregateParameter
+				Get
+					Dim parametro As AggregateParameter = New AggregateParameter(ColumnNames.ValMoraMulta_Bol, Parameters.ValMoraMulta_Bol)
+					Me._clause._entity.Query.AddAggregateParameter(parametro)
+					Return parametro
+				End Get
+			End Property
+
+			Public ReadOnly Property ValAcrescimo_Bol() As AggregateParameter
+				Get
+					Dim parametro As AggregateParameter = New AggregateParameter(ColumnNames.ValAcrescimo_Bol, Parameters.ValAcrescimo_Bol)
+					Me._clause._entity.Query.AddAggregateParameter(parametro)
+					Return parametro
+				End Get
+			End Property
+
+			Public ReadOnly Property ValCobrado_Bol() As AggregateParameter
+				Get
+					Dim parametro As AggregateParameter = New AggregateParameter(ColumnNames.ValCobrado_Bol, Parameters.ValCobrado_Bol)
+					Me._clause._entity.Query.AddAggregateParameter(parametro)
+					Return parametro
+				End Get
+			End Property
+
+			Public ReadOnly Property ValDoc_Bol() As AggregateParameter
+				Get
+					Dim parametro As AggregateParameter = New AggregateParameter(ColumnNames.ValDoc_Bol, Parameters.ValDoc_Bol)
+					Me._clause._entity.Query.AddAggregateParameter(parametro)
+					Return parametro
+				End Get
+			End Property
+
+			Public ReadOnly Property Instrucao_Bol() As AggregateParameter
+				Get
+					Dim parametro As AggregateParameter = New AggregateParameter(ColumnNames.Instrucao_Bol, Parameters.Instrucao_Bol)
+					Me._clause._entity.Query.AddAggregateParameter(parametro)
+					Return parametro
+				End Get
+			End Property
+
+			Public ReadOnly Property CampoLivre_Bol() As AggregateParameter
+				Get
+					Dim parametro As AggregateParameter = New AggregateParameter(ColumnNames.CampoLivre_Bol, Parameters.CampoLivre_Bol)
+					Me._clause._entity.Query.AddAggregateParameter(parametro)
+					Return parametro
+				End Get
+			End Property
+
+			Public ReadOnly Property DataCorrecao_Bol() As AggregateParameter
+				Get
+					Dim parametro As AggregateParameter = New AggregateParameter(ColumnNames.DataCorrecao_Bol, Parameters.DataCorrecao_Bol)
+					Me._clause._entity.Query.AddAggregateParameter(parametro)
+					Return parametro
+				End Get
+			End Property
+
+			Public ReadOnly Property UsoBanco_Bol() As AggregateParameter
+				Get
+					Dim parametro As AggregateParameter = New AggregateParameter(ColumnNames.UsoBanco_Bol, Parameters.UsoBanco_Bol)
+					Me._clause._entity.Query.AddAggregateParameter(parametro)
+					Return parametro
+				End Get
+			End Property
+
+			Public ReadOnly Property ClienteVen_Bol() As AggregateParameter
+				Get
+					Dim parametro As AggregateParameter = New AggregateParameter(ColumnNames.ClienteVen_Bol, Parameters.ClienteVen_Bol)
+					Me._clause._entity.Query.AddAggregateParameter(parametro)
+					Return parametro
+				End Get
+			End Property
+
+			Public ReadOnly Property DataVenc_bol() As AggregateParameter
+				Get
+					Dim parametro As AggregateParameter = New AggregateParameter(ColumnNames.DataVenc_bol, Parameters.DataVenc_bol)
+					Me._clause._entity.Query.AddAggregateParameter(parametro)
+					Return parametro
+				End Get
+			End Property
+
+			Public ReadOnly Property ValDiaAtraso_Bol() As AggregateParameter
+				Get
+					Dim parametro As AggregateParameter = New AggregateParameter(ColumnNames.ValDiaAtraso_Bol, Parameters.ValDiaAtraso_Bol)
+					Me._clause._entity.Query.AddAggregateParameter(parametro)
+					Return parametro
+				End Get
+			End Property
+
+			Public ReadOnly Property ValMultaAtraso_Bol() As AggregateParameter
+				Get
+					Dim parametro As AggregateParameter = New AggregateParameter(ColumnNames.ValMultaAtraso_Bol, Parameters.ValMultaAtraso_Bol)
+					Me._clause._entity.Query.AddAggregateParameter(parametro)
+					Return parametro
+				End Get
+			End Property
+
+			Public ReadOnly Property Empresa_bol() As AggregateParameter
+				Get
+					Dim parametro As AggregateParameter = New AggregateParameter(ColumnNames.Empresa_bol, Parameters.Empresa_bol)
+					Me._clause._entity.Query.AddAggregateParameter(parametro)
+					Return parametro
+				End Get
+			End Property
+
+			Public ReadOnly Property ContaBanco_bol() As AggregateParameter
+				Get
+					Dim parametro As AggregateParameter = New AggregateParameter(ColumnNames.ContaBanco_bol, Parameters.ContaBanco_bol)
+					Me._clause._entity.Query.AddAggregateParameter(parametro)
+					Return parametro
+				End Get
+			End Property
+
+			Public ReadOnly Property BoletoParcial_bol() As AggregateParameter
+				Get
+					Dim parametro As AggregateParameter = New AggregateParameter(ColumnNames.BoletoParcial_bol, Parameters.BoletoParcial_bol)
+					Me._clause._entity.Query.AddAggregateParameter(parametro)
+					Return parametro
+				End Get
+			End Property
+
+			Public ReadOnly Property InstrucaoImp_bol() As AggregateParameter
+				Get
+					Dim parametro As AggregateParameter = New AggregateParameter(ColumnNames.InstrucaoImp_bol, Parameters.InstrucaoImp_bol)
+					Me._clause._entity.Query.AddAggregateParameter(parametro)
+					Return parametro
+				End Get
+			End Property
+
+			Public ReadOnly Property LinhaDigitavel_Bol() As AggregateParameter
+				Get
+					Dim parametro As AggregateParameter = New AggregateParameter(ColumnNames.LinhaDigitavel_Bol, Parameters.LinhaDigitavel_Bol)
+					Me._clause._entity.Query.AddAggregateParameter(parametro)
+					Return parametro
+				End Get
+			End Property
+
+			Public ReadOnly Property DataAlt_Bol() As AggregateParameter
+				Get
+					Dim parametro As AggregateParameter = New AggregateParameter(ColumnNames.DataAlt_Bol, Parameters.DataAlt_Bol)
+					Me._clause._entity.Query.AddAggregateParameter(parametro)
+					Return parametro
+				End Get
+			End Property
+
+			Public ReadOnly Property CedenteRemessa_bol() As AggregateParameter
+				Get
+					Dim parametro As AggregateParameter = New AggregateParameter(ColumnNames.CedenteRemessa_bol, Parameters.CedenteRemessa_bol)
+					Me._clause._entity.Query.AddAggregateParameter(parametro)
+					Return parametro
+				End Get
+			End Property
+
+			Public ReadOnly Property EnviaPorEmail_bol() As AggregateParameter
+				Get
+					Dim parametro As AggregateParameter = New AggregateParameter(ColumnNames.EnviaPorEmail_bol, Parameters.EnviaPorEmail_bol)
+					Me._clause._entity.Query.AddAggregateParameter(parametro)
+					Return parametro
+				End Get
+			End Property
+
+			Public ReadOnly Property DataEnvioPorEmail_bol() As AggregateParameter
+				Get
+					Dim parametro As AggregateParameter = New AggregateParameter(ColumnNames.DataEnvioPorEmail_bol, Parameters.DataEnvioPorEmail_bol)
+					Me._clause._entity.Query.AddAggregateParameter(parametro)
+					Return parametro
+				End Get
+			End Property
+
+			Public ReadOnly Property TipoCobranca_bol() As AggregateParameter
+				Get
+					Dim parametro As AggregateParameter = New AggregateParameter(ColumnNames.TipoCobranca_bol, Parameters.TipoCobranca_bol)
+					Me._clause._entity.Query.AddAggregateParameter(parametro)
+					Return parametro
+				End Get
+			End Property
+
+			Public ReadOnly Property DataReenvioPorEmail_bol() As AggregateParameter
+				Get
+					Dim parametro As AggregateParameter = New AggregateParameter(ColumnNames.DataReenvioPorEmail_bol, Parameters.DataReenvioPorEmail_bol)
+					Me._clause._entity.Query.AddAggregateParameter(parametro)
+					Return parametro
+				End Get
+			End Property
+
+			Public ReadOnly Property EmpresaPcb_bol() As AggregateParameter
+				Get
+					Dim parametro As AggregateParameter = New AggregateParameter(ColumnNames.EmpresaPcb_bol, Parameters.EmpresaPcb_bol)
+					Me._clause._entity.Query.AddAggregateParameter(parametro)
+					Return parametro
+				End Get
+			End Property
+
+			Public ReadOnly Property NumPcb_bol() As AggregateParameter
+				Get
+					Dim parametro As AggregateParameter = New AggregateParameter(ColumnNames.NumPcb_bol, Parameters.NumPcb_bol)
+					Me._clause._entity.Query.AddAggregateParameter(parametro)
+					Return parametro
+				End Get
+			End Property
+
+			Public ReadOnly Property Origem_bol() As AggregateParameter
+				Get
+					Dim parametro As AggregateParameter = New AggregateParameter(ColumnNames.Origem_bol, Parameters.Origem_bol)
+					Me._clause._entity.Query.AddAggregateParameter(parametro)
+					Return parametro
+				End Get
+			End Property
+
+			Public ReadOnly Property Agencia_bol() As AggregateParameter
+				Get
+					Dim parametro As AggregateParameter = New AggregateParameter(ColumnNames.Agencia_bol, Parameters.Agencia_bol)
+					Me._clause._entity.Query.AddAggregateParameter(parametro)
+					Return parametro
+				End Get
+			End Property
+
+			Public ReadOnly Property Convenio_bol() As AggregateParameter
+				Get
+					Dim parametro As AggregateParameter = New AggregateParameter(ColumnNames.Convenio_bol, Parameters.Convenio_bol)
+					Me._clause._entity.Query.AddAggregateParameter(parametro)
+					Return parametro
+				End Get
+			End Property
+
+			Public ReadOnly Property TipoInsc_bol() As AggregateParameter
+				Get
+					Dim parametro As AggregateParameter = New AggregateParameter(ColumnNames.TipoInsc_bol, Parameters.TipoInsc_bol)
+					Me._clause._entity.Query.AddAggregateParameter(parametro)
+					Return parametro
+				End Get
+			End Property
+
+			Public ReadOnly Property CGC_bol() As AggregateParameter
+				Get
+					Dim parametro As AggregateParameter = New AggregateParameter(ColumnNames.CGC_bol, Parameters.CGC_bol)
+					Me._clause._entity.Query.AddAggregateParameter(parametro)
+					Return parametro
+				End Get
+			End Property
+
+			Public ReadOnly Property RegistroOnLine_Bol() As AggregateParameter
+				Get
+					Dim parametro As AggregateParameter = New AggregateParameter(ColumnNames.RegistroOnLine_Bol, Parameters.RegistroOnLine_Bol)
+					Me._clause._entity.Query.AddAggregateParameter(parametro)
+					Return parametro
+				End Get
+			End Property
+
+			Public ReadOnly Property OrigemBoleto_bol() As AggregateParameter
+				Get
+					Dim parametro As AggregateParameter = New AggregateParameter(ColumnNames.OrigemBoleto_bol, Parameters.OrigemBoleto_bol)
+					Me._clause._entity.Query.AddAggregateParameter(parametro)
+					Return parametro
+				End Get
+			End Property
+
+			Public ReadOnly Property Ididc_bol() As AggregateParameter
+				Get
+					Dim parametro As AggregateParameter = New AggregateParameter(ColumnNames.Ididc_bol, Parameters.Ididc_bol)
+					Me._clause._entity.Query.AddAggregateParameter(parametro)
+					Return parametro
+				End Get
+			End Property
+
+			Public ReadOnly Property BoletoBase64_bol() As AggregateParameter
+				Get
+					Dim parametro As AggregateParameter = New AggregateParameter(ColumnNames.BoletoBase64_bol, Parameters.BoletoBase64_bol)
+					Me._clause._entity.Query.AddAggregateParameter(parametro)
+					Return parametro
+				End Get
+			End Property
+
+			Public ReadOnly Property IdUnicoIntermediario_bol() As AggregateParameter
+				Get
+					Dim parametro As AggregateParameter = New AggregateParameter(ColumnNames.IdUnicoIntermediario_bol, Parameters.IdUnicoIntermediario_bol)
+					Me._clause._entity.Query.AddAggregateParameter(parametro)
+					Return parametro
+				End Get
+			End Property
+
+			Private _clause As AggregateClause
+		End Class
+
 		''' <summary>
 		''' Set only by the constructor.
 		''' </summary>

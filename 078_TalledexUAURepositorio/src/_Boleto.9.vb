@@ -785,6 +785,74 @@ Partial Public MustInherit Class _Boleto
             End Get
         End Property
 
+        Public Sub New(ByVal JParameter As Talledex.UAU.DAL.JoinParameter)
+            Me._joinparameter = JParameter
+        End Sub
+
+        Public ReadOnly Property TearOff() As TearOffJoinParameter
+            Get
+                If _tearOff Is Nothing Then
+                    _tearOff = New TearOffJoinParameter(_joinparameter)
+                End If
+                Return _tearOff
+            End Get
+        End Property
+
+        Private _SeuNum_Bol_J As Talledex.UAU.DAL.JoinCondition = Nothing
+        Private _Banco_Bol_J As Talledex.UAU.DAL.JoinCondition = Nothing
+        Private _DataEmis_Bol_J As Talledex.UAU.DAL.JoinCondition = Nothing
+        Private _DataGera_Bol_J As Talledex.UAU.DAL.JoinCondition = Nothing
+        Private _NumArq_Bol_J As Talledex.UAU.DAL.JoinCondition = Nothing
+        Private _LocalPgto_Bol_J As Talledex.UAU.DAL.JoinCondition = Nothing
+        Private _NumDoc_Bol_J As Talledex.UAU.DAL.JoinCondition = Nothing
+        Private _Aceite_Bol_J As Talledex.UAU.DAL.JoinCondition = Nothing
+        Private _Especie_Bol_J As Talledex.UAU.DAL.JoinCondition = Nothing
+        Private _Carteira_Bol_J As Talledex.UAU.DAL.JoinCondition = Nothing
+        Private _EspecieDoc_Bol_J As Talledex.UAU.DAL.JoinCondition = Nothing
+        Private _AgCodCed_Bol_J As Talledex.UAU.DAL.JoinCondition = Nothing
+        Private _NossoNum_Bol_J As Talledex.UAU.DAL.JoinCondition = Nothing
+        Private _ValDesconto_Bol_J As Talledex.UAU.DAL.JoinCondition = Nothing
+        Private _ValDeducao_Bol_J As Talledex.UAU.DAL.JoinCondition = Nothing
+        Private _ValMoraMulta_Bol_J As Talledex.UAU.DAL.JoinCondition = Nothing
+        Private _ValAcrescimo_Bol_J As Talledex.UAU.DAL.JoinCondition = Nothing
+        Private _ValCobrado_Bol_J As Talledex.UAU.DAL.JoinCondition = Nothing
+        Private _ValDoc_Bol_J As Talledex.UAU.DAL.JoinCondition = Nothing
+        Private _Instrucao_Bol_J As Talledex.UAU.DAL.JoinCondition = Nothing
+        Private _CampoLivre_Bol_J As Talledex.UAU.DAL.JoinCondition = Nothing
+        Private _DataCorrecao_Bol_J As Talledex.UAU.DAL.JoinCondition = Nothing
+        Private _UsoBanco_Bol_J As Talledex.UAU.DAL.JoinCondition = Nothing
+        Private _ClienteVen_Bol_J As Talledex.UAU.DAL.JoinCondition = Nothing
+        Private _DataVenc_bol_J As Talledex.UAU.DAL.JoinCondition = Nothing
+        Private _ValDiaAtraso_Bol_J As Talledex.UAU.DAL.JoinCondition = Nothing
+        Private _ValMultaAtraso_Bol_J As Talledex.UAU.DAL.JoinCondition = Nothing
+        Private _Empresa_bol_J As Talledex.UAU.DAL.JoinCondition = Nothing
+        Private _ContaBanco_bol_J As Talledex.UAU.DAL.JoinCondition = Nothing
+        Private _BoletoParcial_bol_J As Talledex.UAU.DAL.JoinCondition = Nothing
+        Private _InstrucaoImp_bol_J As Talledex.UAU.DAL.JoinCondition = Nothing
+        Private _LinhaDigitavel_Bol_J As Talledex.UAU.DAL.JoinCondition = Nothing
+        Private _DataAlt_Bol_J As Talledex.UAU.DAL.JoinCondition = Nothing
+        Private _CedenteRemessa_bol_J As Talledex.UAU.DAL.JoinCondition = Nothing
+        Private _EnviaPorEmail_bol_J As Talledex.UAU.DAL.JoinCondition = Nothing
+        Private _DataEnvioPorEmail_bol_J As Talledex.UAU.DAL.JoinCondition = Nothing
+        Private _TipoCobranca_bol_J As Talledex.UAU.DAL.JoinCondition = Nothing
+        Private _DataReenvioPorEmail_bol_J As Talledex.UAU.DAL.JoinCondition = Nothing
+        Private _EmpresaPcb_bol_J As Talledex.UAU.DAL.JoinCondition = Nothing
+        Private _NumPcb_bol_J As Talledex.UAU.DAL.JoinCondition = Nothing
+        Private _Origem_bol_J As Talledex.UAU.DAL.JoinCondition = Nothing
+        Private _Agencia_bol_J As Talledex.UAU.DAL.JoinCondition = Nothing
+        Private _Convenio_bol_J As Talledex.UAU.DAL.JoinCondition = Nothing
+        Private _TipoInsc_bol_J As Talledex.UAU.DAL.JoinCondition = Nothing
+        Private _CGC_bol_J As Talledex.UAU.DAL.JoinCondition = Nothing
+        Private _RegistroOnLine_Bol_J As Talledex.UAU.DAL.JoinCondition = Nothing
+        Private _OrigemBoleto_bol_J As Talledex.UAU.DAL.JoinCondition = Nothing
+        Private _Ididc_bol_J As Talledex.UAU.DAL.JoinCondition = Nothing
+        Private _BoletoBase64_bol_J As Talledex.UAU.DAL.JoinCondition = Nothing
+        Private _IdUnicoIntermediario_bol_J As Talledex.UAU.DAL.JoinCondition = Nothing
+        Private _CodigoDeBarras_Bol_J As Talledex.UAU.DAL.JoinCondition = Nothing
+        Private _IdUnicoCancelamento_bol_J As Talledex.UAU.DAL.JoinCondition = Nothing
+        Private _joinparameter As Talledex.UAU.DAL.JoinParameter
+        Private _tearOff As TearOffJoinParameter
+
     End Class
 #End Region
 

@@ -513,6 +513,16 @@ Namespace UAU.DAL
             Return field
         End Function
 
+        ''' <summary>The field of the current row for the column of field, found again by its name.</summary>
+        Protected Function GetField(ByVal field As UAUADODB.Field) As UAUADODB.Field
+            Return DefaultView.Fields(field.Name)
+        End Function
+
+        ''' <summary>The size the column is declared with (characters for text, bytes for binary).</summary>
+        Public Function GetColumnMaxSize(ByVal columnName As String) As Integer
+            Return DefaultView.Fields(columnName).DefinedSize
+        End Function
+
         Public Function IsColumnNull(ByVal columnName As String) As Boolean
             Dim v As Object = DefaultView.Fields(columnName).Value
             Return v Is Nothing OrElse TypeOf v Is DBNull
@@ -570,6 +580,12 @@ Namespace UAU.DAL
             Return CByte(If(Read(field), 0))
         End Function
         Protected Sub SetByte(ByVal field As UAUADODB.Field, ByVal value As Byte)
+            Write(field, value)
+        End Sub
+        Protected Function GetByteArray(ByVal field As UAUADODB.Field) As Byte()
+            Return CType(Read(field), Byte())
+        End Function
+        Protected Sub SetByteArray(ByVal field As UAUADODB.Field, ByVal value As Byte())
             Write(field, value)
         End Sub
         Protected Function GetDouble(ByVal field As UAUADODB.Field) As Double

@@ -41,6 +41,19 @@ Namespace UAU.DAL
                 MyBase.Add(join)
                 Return join
             End Function
+
+            ''' <summary>The join added under JoinedAlias; the same as Item(JoinedAlias).</summary>
+            Public Function This(ByVal JoinedAlias As String) As JoinParameter
+                Return Me.Item(JoinedAlias)
+            End Function
+
+            Public Function [Get](ByVal JoinedAlias As String) As JoinParameter
+                Return Me.Item(JoinedAlias)
+            End Function
+
+            Public Function Join(ByVal JoinedAlias As String) As JoinParameter
+                Return Me.Item(JoinedAlias)
+            End Function
         End Class
 
         Private Const OpenMark As String = "("

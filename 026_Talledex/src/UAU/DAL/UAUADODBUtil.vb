@@ -110,7 +110,7 @@ Public Module UAUADODBUtil
     ''' <remarks></remarks>
     Public Function CriaADODBAParameter(ByVal Nome As String, _
                                         ByVal Tipo As Data.SqlDbType, _
-                                        ByVal Tamanho As Integer) _
+                                        Optional ByVal Tamanho As Integer = 0) _
                                         As UAUADODB.Parameter
 
         Dim prm As New UAUADODB.Parameter
