@@ -22,6 +22,15 @@ Public Class LogAuditoriaLgpd
         Alteracao = 2
     End Enum
 
+    ''' <summary>
+    ''' The kind of code passed as tipoPessoa to ExisteCriptografiaAtiva: 0 a person's code, any
+    ''' other value a prospect's.
+    ''' </summary>
+    Public Enum EnumTipoLog
+        Pessoa = 0
+        Prospect = 1
+    End Enum
+
     Public Sub GravarLog(acao As Byte, tipoContexto As Integer, codigoPessoa As Integer, origem As String)
         Try
             logLgpd.GravarLog(acao, tipoContexto, codigoPessoa, origem)

@@ -7,7 +7,7 @@ Public Class GerEventos
 #Region "Atualiza"
 
     Public Sub InserirEventos(ByVal dadosEventos As EventosInfo)
-        Dim oEventos As New Eventos
+        Dim oEventos As New Repositorio.Eventos
         Try
             ' Descricao_ev is passed through TrocarCaracteresEspeciais before the insert, so the
             ' stored text can differ from what the caller supplied.
@@ -25,7 +25,7 @@ Public Class GerEventos
 
 
     Public Sub ExcluirEventosAnterioresAData(ByVal chaveEvento As String, ByVal dataLimite As DateTime)
-        Dim oEvento As New Eventos
+        Dim oEvento As New Repositorio.Eventos
         Dim sql As New System.Text.StringBuilder
         Try
             sql.Append("DELETE FROM " & oEvento.QuerySource)
@@ -54,7 +54,7 @@ Public Class GerEventos
     ''' Verifica se possui evento de exclusão de parcela em um processo
     ''' </summary>
     Public Function VerificarExclusaoParcela(ByVal CodEmpresa As String, ByVal CodProcesso As String, ByVal CodObra As String) As ResultadoExecucao
-        Dim oEventos As New Eventos
+        Dim oEventos As New Repositorio.Eventos
         Dim sql As New System.Text.StringBuilder
         Dim oResultado As New ResultadoExecucao
         Try
@@ -124,7 +124,7 @@ Public Class GerEventos
     ''' </summary>
     ''' <returns>Lista de eventos</returns>
     Public Function ConsultarLogEventos(ByVal Chave As String, ByVal DataInicio As Date, ByVal DataFim As Date) As List(Of EventosInfo)
-        Dim oEventos As New Eventos
+        Dim oEventos As New Repositorio.Eventos
         Try
             ' "venda" is the only key supported. Any other key throws.
             Select Case Chave
@@ -146,8 +146,8 @@ Public Class GerEventos
         End Try
     End Function
 
-    Public Function ConsultarEventos(dataInicio As Date, dataFinal As Date, usuario As String) As Eventos
-        Dim oEventos As New Eventos
+    Public Function ConsultarEventos(dataInicio As Date, dataFinal As Date, usuario As String) As Repositorio.Eventos
+        Dim oEventos As New Repositorio.Eventos
         Dim sql As New System.Text.StringBuilder
         Dim where As String = ""
 
