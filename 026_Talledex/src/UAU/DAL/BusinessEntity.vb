@@ -352,7 +352,7 @@ Namespace UAU.DAL
         ''' </summary>
         Public Overridable Sub AddNew()
             If Not IsOpen Then
-                LoadFromSql("SELECT * FROM [" & QuerySource & "] WHERE 1 = 0")
+                LoadFromSql(SelectSQL & " WHERE 1 = 0")
             End If
             _view.AddNew()
         End Sub
@@ -437,7 +437,7 @@ Namespace UAU.DAL
                 cmd.Parameters.Append(CreateIDataParameter("@" & key, CurrentValue(key)))
             Next
             cmd.CommandType = UAUADODB.CommandTypeEnum.adCmdText
-            cmd.CommandText = "SELECT * FROM [" & QuerySource & "] WHERE " & String.Join(" AND ", where)
+            cmd.CommandText = SelectSQL & " WHERE " & String.Join(" AND ", where)
             TransactionMgr.ThreadTransactionMgr().Enlist(cmd, Me)
             Dim fresh As UAUADODB.Recordset = cmd.Execute()
             If fresh.State = UAUADODB.ObjectStateEnum.adStateOpen AndAlso Not fresh.EOF Then
