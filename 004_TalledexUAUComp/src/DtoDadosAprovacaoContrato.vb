@@ -301,7 +301,7 @@ Public Class DtoDadosAprovacaoContrato
                         .UseParameter = False
                         .Operator = WhereParameter.Operand.Like_
                         .Value = codContratos
-                        .Conjunction = WhereParameter.Conj.AND_
+                        .Conjuction = WhereParameter.Conj.AND_
                     End With
 
                     .Query.AddWhereParemeter(whereParam)
@@ -313,7 +313,7 @@ Public Class DtoDadosAprovacaoContrato
                         .UseParameter = False
                         .Operator = WhereParameter.Operand.Like_
                         .Value = codPessoas
-                        .Conjunction = WhereParameter.Conj.AND_
+                        .Conjuction = WhereParameter.Conj.AND_
                     End With
 
                     .Query.AddWhereParemeter(whereParam)
@@ -326,7 +326,7 @@ Public Class DtoDadosAprovacaoContrato
                         .UseParameter = False
                         .Operator = WhereParameter.Operand.Equal
                         .Value = tipoContrato
-                        .Conjunction = WhereParameter.Conj.AND_
+                        .Conjuction = WhereParameter.Conj.AND_
                     End With
 
                     .Query.AddWhereParemeter(whereParam)
@@ -338,7 +338,7 @@ Public Class DtoDadosAprovacaoContrato
                         .UseParameter = False
                         .Operator = WhereParameter.Operand.Equal
                         .Value = situacaoCont
-                        .Conjunction = WhereParameter.Conj.AND_
+                        .Conjuction = WhereParameter.Conj.AND_
                     End With
 
                     .Query.AddWhereParemeter(whereParam)
@@ -378,7 +378,7 @@ Public Class DtoDadosAprovacaoContrato
                         .UseParameter = False
                         .Operator = WhereParameter.Operand.Like_
                         .Value = codContratos
-                        .Conjunction = WhereParameter.Conj.AND_
+                        .Conjuction = WhereParameter.Conj.AND_
                     End With
 
                     .Query.AddWhereParemeter(whereParam)
@@ -390,7 +390,7 @@ Public Class DtoDadosAprovacaoContrato
                         .UseParameter = False
                         .Operator = WhereParameter.Operand.Like_
                         .Value = codPessoas
-                        .Conjunction = WhereParameter.Conj.AND_
+                        .Conjuction = WhereParameter.Conj.AND_
                     End With
 
                     .Query.AddWhereParemeter(whereParam)
@@ -402,7 +402,7 @@ Public Class DtoDadosAprovacaoContrato
                         .UseParameter = False
                         .Operator = WhereParameter.Operand.Equal
                         .Value = tipoContrato
-                        .Conjunction = WhereParameter.Conj.AND_
+                        .Conjuction = WhereParameter.Conj.AND_
                     End With
 
                     .Query.AddWhereParemeter(whereParam)
@@ -414,7 +414,7 @@ Public Class DtoDadosAprovacaoContrato
                         .UseParameter = False
                         .Operator = WhereParameter.Operand.Equal
                         .Value = situacaoCont
-                        .Conjunction = WhereParameter.Conj.AND_
+                        .Conjuction = WhereParameter.Conj.AND_
                     End With
 
                     .Query.AddWhereParemeter(whereParam)
@@ -477,7 +477,7 @@ Public Class DtoDadosAprovacaoContrato
                     .UseParameter = False
                     .Operator = WhereParameter.Operand.Equal
                     .Value = Constantes.Organizacao.Empresa
-                    .Conjunction = WhereParameter.Conj.AND_
+                    .Conjuction = WhereParameter.Conj.AND_
                 End With
                 .Query.AddWhereParemeter(whereParam)
 
@@ -534,7 +534,7 @@ Public Class DtoDadosAprovacaoContrato
                     .UseParameter = False
                     .Operator = WhereParameter.Operand.Equal
                     .Value = Constantes.Organizacao.Empresa
-                    .Conjunction = WhereParameter.Conj.AND_
+                    .Conjuction = WhereParameter.Conj.AND_
                 End With
                 .Query.AddWhereParemeter(whereParam)
 
@@ -545,7 +545,7 @@ Public Class DtoDadosAprovacaoContrato
                     .UseParameter = False
                     .Operator = WhereParameter.Operand.ThanDiff
                     .Value = Constantes.EstruturaAprovacao.NaoDefinida
-                    .Conjunction = WhereParameter.Conj.AND_
+                    .Conjuction = WhereParameter.Conj.AND_
                 End With
                 .Query.AddWhereParemeter(whereParam)
             End With

@@ -1,7 +1,7 @@
 Imports System.Collections.Generic
 Imports System.Text
 Imports Talledex.UAU.Repositorio
-Imports ADODB = UAUADODB
+Imports UAUADODB
 
 Partial Public Class GerComissao
     Implements IDisposable

@@ -395,9 +395,9 @@ Partial Public Class GerItensPedidos
                 ' Order items are joined to inputs through the linked input (InsVinc_pedsi), not
                 ' through the order item's own input.
                 .Joins.Add(gerInsumo.InfoEntityName, Infra.InfoBase.Enumeradores.enumJoinType.InnerJoin)
-                .Joins(gerInsumo.InfoEntityName).Empresa_pedsi.JoinColumn = gerInsumo.Where.Empresa_ins.FieldName
-                .Joins(gerInsumo.InfoEntityName).Obra_pedsi.JoinColumn = gerInsumo.Where.Obra_ins.FieldName
-                .Joins(gerInsumo.InfoEntityName).InsVinc_pedsi.JoinColumn = gerInsumo.Where.Cod_ins.FieldName
+                .Joins(gerInsumo.InfoEntityName).Empresa_pedsi.JoinColumn = gerInsumo.Where.Empresa_ins.Column
+                .Joins(gerInsumo.InfoEntityName).Obra_pedsi.JoinColumn = gerInsumo.Where.Obra_ins.Column
+                .Joins(gerInsumo.InfoEntityName).InsVinc_pedsi.JoinColumn = gerInsumo.Where.Cod_ins.Column
 
                 ' Itens de pedido sem confirmar e com serviço do tipo quantidade
                 .Where.Empresa_pedsi.Value = codigoEmpresa
@@ -510,9 +510,9 @@ Partial Public Class GerItensPedidos
             ' Relaciona as tabelas
             With gerItensPedido
                 .Joins.Add(gerPedido.InfoEntityName, Infra.InfoBase.Enumeradores.enumJoinType.InnerJoin)
-                .Joins(gerPedido.InfoEntityName).Empresa_temp.JoinColumn = gerPedido.Where.Empresa_ped.FieldName
-                .Joins(gerPedido.InfoEntityName).Obra_temp.JoinColumn = gerPedido.Where.Obra_ped.FieldName
-                .Joins(gerPedido.InfoEntityName).NumPedido_temp.JoinColumn = gerPedido.Where.Cod_ped.FieldName
+                .Joins(gerPedido.InfoEntityName).Empresa_temp.JoinColumn = gerPedido.Where.Empresa_ped.Column
+                .Joins(gerPedido.InfoEntityName).Obra_temp.JoinColumn = gerPedido.Where.Obra_ped.Column
+                .Joins(gerPedido.InfoEntityName).NumPedido_temp.JoinColumn = gerPedido.Where.Cod_ped.Column
 
                 ' Itens de Frete fora da cotação ativos
                 .Where.Empresa_temp.Value = codigoEmpresa

@@ -242,7 +242,7 @@ Partial Public Class GerItensPedidos
                 .Query.AddGroupBy(ItensCotServ_temp.ColumnNames.Cotacao_ServTemp)
 
                 ' And joins the company and quotation conditions.
-                .Query.Load(DynamicQuery.Params.OpBoolean.And)
+                .Query.Load("AND")
 
             End With
 
@@ -280,7 +280,7 @@ Partial Public Class GerItensPedidos
             ' The filter belongs to the Cotacao entity, so it has to be added explicitly as a
             ' where parameter of the item query.
             itensPedidoInfo.Query.AddWhereParemeter(cotacaoFiltro.Where.NumCotG_cot)
-            itensPedidoInfo.Query.Load(DynamicQuery.Params.OpBoolean.And)
+            itensPedidoInfo.Query.Load("AND")
 
             Return itensPedidoInfo
 

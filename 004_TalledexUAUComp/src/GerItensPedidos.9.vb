@@ -29,31 +29,31 @@ Partial Public Class GerItensPedidos
 
         Try
             With rec
-                .Query.AddResultColumn(ItensCotServ_temp.Parameters.NumPedido_ServTemp.ColumnsName, "Cod_ped")
-                .Query.AddResultColumn(ItensCotServ_temp.Parameters.Unid_ServTemp.ColumnsName, "UnidItem")
-                .Query.AddResultColumn(ItensCotServ_temp.Parameters.QtdeCot_ServTemp.ColumnsName, "QtdeItem")
-                .Query.AddResultColumn(ItensCotServ_temp.Parameters.PrecoOrc_ServTemp.ColumnsName, "PrecoItem")
+                .Query.AddResultColumn(ItensCotServ_temp.Parameters.NumPedido_ServTemp.ColumnName, "Cod_ped")
+                .Query.AddResultColumn(ItensCotServ_temp.Parameters.Unid_ServTemp.ColumnName, "UnidItem")
+                .Query.AddResultColumn(ItensCotServ_temp.Parameters.QtdeCot_ServTemp.ColumnName, "QtdeItem")
+                .Query.AddResultColumn(ItensCotServ_temp.Parameters.PrecoOrc_ServTemp.ColumnName, "PrecoItem")
                 ' A null quantity or price gives 0 instead of a null total; for example 2.5 × 40
                 ' gives 100, while 2.5 × null gives 0.
                 .Query.AddResultColumn("COALESCE((QtdeCot_ServTemp * PrecoOrc_ServTemp), 0)", "ValrTotalItem")
-                .Query.AddResultColumn(ItensCotServ_temp.Parameters.Empresa_ServTemp.ColumnsName, "EmpresaItem")
-                .Query.AddResultColumn(ItensCotServ_temp.Parameters.Obra_ServTemp.ColumnsName, "ObraItem")
-                .Query.AddResultColumn(ItensCotServ_temp.Parameters.ItemPed_ServTemp.ColumnsName, "NumItemPed")
-                .Query.AddResultColumn(ItensCotServ_temp.Parameters.Serv_ServTemp.ColumnsName, "CodItem")
+                .Query.AddResultColumn(ItensCotServ_temp.Parameters.Empresa_ServTemp.ColumnName, "EmpresaItem")
+                .Query.AddResultColumn(ItensCotServ_temp.Parameters.Obra_ServTemp.ColumnName, "ObraItem")
+                .Query.AddResultColumn(ItensCotServ_temp.Parameters.ItemPed_ServTemp.ColumnName, "NumItemPed")
+                .Query.AddResultColumn(ItensCotServ_temp.Parameters.Serv_ServTemp.ColumnName, "CodItem")
                 ' Composicoes is left-joined, so an item whose service code has no catalogue row
                 ' is still returned, labelled 'Serviço Excluído'.
                 .Query.AddResultColumn("COALESCE(descr_comp, 'Serviço Excluído')", "DescItem")
-                .Query.AddResultColumn(ItensCotServ_temp.Parameters.DtInicio_ServTemp.ColumnsName, "DtInicioServItem")
-                .Query.AddResultColumn(ItensCotServ_temp.Parameters.Obs_ServTemp.ColumnsName, "ObservacaoItem")
+                .Query.AddResultColumn(ItensCotServ_temp.Parameters.DtInicio_ServTemp.ColumnName, "DtInicioServItem")
+                .Query.AddResultColumn(ItensCotServ_temp.Parameters.Obs_ServTemp.ColumnName, "ObservacaoItem")
                 ' Converting to varchar style 103 (dd/mm/yyyy) and back drops the time of day, so
                 ' DtSolicitacaoPed holds only the order date, for example 14:30 on a given day
                 ' becomes midnight of that day.
                 .Query.AddResultExpression("Convert(DateTime,CONVERT(VARCHAR(10) ,Pedidos.DtPedido_ped ,103),103)", "DtSolicitacaoPed")
-                .Query.AddResultColumn(Pedidos.Parameters.Quem_ped.ColumnsName, "UsrSolicitacaoPed")
-                .Query.AddResultColumn(Usuarios.Parameters.Nome_usr.ColumnsName, "NomeUsrSolicitacaoPed")
-                .Query.AddResultColumn(Pedidos.Parameters.ObsPedido_ped.ColumnsName, "ObservacaoPed")
+                .Query.AddResultColumn(Pedidos.Parameters.Quem_ped.ColumnName, "UsrSolicitacaoPed")
+                .Query.AddResultColumn(Usuarios.Parameters.Nome_usr.ColumnName, "NomeUsrSolicitacaoPed")
+                .Query.AddResultColumn(Pedidos.Parameters.ObsPedido_ped.ColumnName, "ObservacaoPed")
 
-                .Query.AddResultColumn(Pedidos.Parameters.Tipo_ped.ColumnsName)
+                .Query.AddResultColumn(Pedidos.Parameters.Tipo_ped.ColumnName)
                 ' The CASE has no ELSE, so any Tipo_ped other than 2, 11, 12 or 13 yields a null
                 ' DescTipoPed.
                 .Query.AddResultColumn("CASE WHEN Tipo_ped = 2 THEN '2 - Serviço regular'
@@ -64,19 +64,19 @@ Partial Public Class GerItensPedidos
                 ' This inner join on company, site and order number drops any item whose order row
                 ' does not exist.
                 .Joins.Add(Pedidos.ClassName, DAL.JoinParameter.enumJoinType.InnerJoin)
-                .Joins(Pedidos.ClassName).Empresa_ServTemp.JoinColumn = Pedidos.Parameters.Empresa_ped.ColumnsName
-                .Joins(Pedidos.ClassName).Obra_ServTemp.JoinColumn = Pedidos.Parameters.Obra_ped.ColumnsName
-                .Joins(Pedidos.ClassName).NumPedido_ServTemp.JoinColumn = Pedidos.Parameters.Cod_ped.ColumnsName
+                .Joins(Pedidos.ClassName).Empresa_ServTemp.JoinColumn = Pedidos.Parameters.Empresa_ped.ColumnName
+                .Joins(Pedidos.ClassName).Obra_ServTemp.JoinColumn = Pedidos.Parameters.Obra_ped.ColumnName
+                .Joins(Pedidos.ClassName).NumPedido_ServTemp.JoinColumn = Pedidos.Parameters.Cod_ped.ColumnName
 
                 ' Users is left-joined on Quem_ped = Login_usr, so an unknown requester still
                 ' returns the row, with a null NomeUsrSolicitacaoPed.
                 .Joins.Add(Usuarios.ClassName, DAL.JoinParameter.enumJoinType.LeftJoin)
                 .Joins(Usuarios.ClassName) _
                     .AddJoinCondition(.Joins(Pedidos.ClassName), Pedidos.Parameters.Quem_ped, DAL.WhereParameter.Operand.Equal) _
-                    .JoinColumn = Usuarios.Parameters.Login_usr.ColumnsName
+                    .JoinColumn = Usuarios.Parameters.Login_usr.ColumnName
 
                 .Joins.Add(Composicoes.ClassName, DAL.JoinParameter.enumJoinType.LeftJoin)
-                .Joins(Composicoes.ClassName).Serv_ServTemp.JoinColumn = Composicoes.Parameters.Cod_comp.ColumnsName
+                .Joins(Composicoes.ClassName).Serv_ServTemp.JoinColumn = Composicoes.Parameters.Cod_comp.ColumnName
 
                 ' All four filters are set, so the result is limited to one service code within
                 ' one order of one company and site.
@@ -287,9 +287,9 @@ Partial Public Class GerItensPedidos
         Try
             ' A contract item of 0 is stored as null. A value that is already null is left as it
             ' is.
-            If Not Info.IsColumnNull(Info.Parameters.ItemContrato_PedSi.ColumnsName) Then
+            If Not Info.IsColumnNull(Info.Parameters.ItemContrato_PedSi.ColumnName) Then
                 If Info.ItemContrato_PedSi = 0 Then
-                    Info.SetColumnNull(Info.Parameters.ItemContrato_PedSi.ColumnsName)
+                    Info.SetColumnNull(Info.Parameters.ItemContrato_PedSi.ColumnName)
                 End If
             End If
             ' The planned month is saved without its time of day.
@@ -308,66 +308,66 @@ Partial Public Class GerItensPedidos
     Public Function CorrigirValorEmColunasQuePermitemNullItemPedido(ByVal infoItens As ItensCot_tempInfo) As ItensCot_tempInfo
         Try
 
-            If Not infoItens.IsColumnNull(infoItens.Parameters.DataConf_temp.ColumnsName) Then
+            If Not infoItens.IsColumnNull(infoItens.Parameters.DataConf_temp.ColumnName) Then
                 If infoItens.DataConf_temp.Equals(Date.MinValue) Then
-                    infoItens.SetColumnNull(infoItens.Parameters.DataConf_temp.ColumnsName)
+                    infoItens.SetColumnNull(infoItens.Parameters.DataConf_temp.ColumnName)
                 End If
             End If
 
-            If Not infoItens.IsColumnNull(infoItens.Parameters.Data_temp.ColumnsName) Then
+            If Not infoItens.IsColumnNull(infoItens.Parameters.Data_temp.ColumnName) Then
                 If infoItens.Data_temp.Equals(Date.MinValue) Then
-                    infoItens.SetColumnNull(infoItens.Parameters.Data_temp.ColumnsName)
+                    infoItens.SetColumnNull(infoItens.Parameters.Data_temp.ColumnName)
                 End If
             End If
 
-            If Not infoItens.IsColumnNull(infoItens.Parameters.DataAlt_temp.ColumnsName) Then
+            If Not infoItens.IsColumnNull(infoItens.Parameters.DataAlt_temp.ColumnName) Then
                 If infoItens.DataAlt_temp.Equals(Date.MinValue) Then
-                    infoItens.SetColumnNull(infoItens.Parameters.DataAlt_temp.ColumnsName)
+                    infoItens.SetColumnNull(infoItens.Parameters.DataAlt_temp.ColumnName)
                 End If
             End If
 
-            If Not infoItens.IsColumnNull(infoItens.Parameters.DataDel_temp.ColumnsName) Then
+            If Not infoItens.IsColumnNull(infoItens.Parameters.DataDel_temp.ColumnName) Then
                 If infoItens.DataDel_temp.Equals(Date.MinValue) Then
-                    infoItens.SetColumnNull(infoItens.Parameters.DataDel_temp.ColumnsName)
+                    infoItens.SetColumnNull(infoItens.Parameters.DataDel_temp.ColumnName)
                 End If
             End If
 
-            If Not infoItens.IsColumnNull(infoItens.Parameters.NumContServico_temp.ColumnsName) Then
+            If Not infoItens.IsColumnNull(infoItens.Parameters.NumContServico_temp.ColumnName) Then
                 If infoItens.NumContServico_temp = 0 Then
-                    infoItens.SetColumnNull(infoItens.Parameters.NumContServico_temp.ColumnsName)
+                    infoItens.SetColumnNull(infoItens.Parameters.NumContServico_temp.ColumnName)
                 End If
             End If
 
-            If Not infoItens.IsColumnNull(infoItens.Parameters.NumAditivo_Temp.ColumnsName) Then
+            If Not infoItens.IsColumnNull(infoItens.Parameters.NumAditivo_Temp.ColumnName) Then
                 If infoItens.NumAditivo_Temp = 0 Then
-                    infoItens.SetColumnNull(infoItens.Parameters.NumAditivo_Temp.ColumnsName)
+                    infoItens.SetColumnNull(infoItens.Parameters.NumAditivo_Temp.ColumnName)
                 End If
             End If
 
-            If Not infoItens.IsColumnNull(infoItens.Parameters.Anexo_temp.ColumnsName) Then
+            If Not infoItens.IsColumnNull(infoItens.Parameters.Anexo_temp.ColumnName) Then
                 If infoItens.Anexo_temp = 0 Then
-                    infoItens.SetColumnNull(infoItens.Parameters.Anexo_temp.ColumnsName)
+                    infoItens.SetColumnNull(infoItens.Parameters.Anexo_temp.ColumnName)
                 End If
             End If
 
-            If Not infoItens.IsColumnNull(infoItens.Parameters.Anexos_temp.ColumnsName) Then
+            If Not infoItens.IsColumnNull(infoItens.Parameters.Anexos_temp.ColumnName) Then
                 If infoItens.Anexos_temp = 0 Then
-                    infoItens.SetColumnNull(infoItens.Parameters.Anexos_temp.ColumnsName)
+                    infoItens.SetColumnNull(infoItens.Parameters.Anexos_temp.ColumnName)
                 End If
             End If
 
             ' VB's Trim returns "" for Nothing, so a Nothing value as well as a blank or
             ' whitespace-only text is set to null.
             If Trim(infoItens.OBS_temp) = "" Then
-                infoItens.SetColumnNull(infoItens.Parameters.OBS_temp.ColumnsName)
+                infoItens.SetColumnNull(infoItens.Parameters.OBS_temp.ColumnName)
             End If
 
             If Trim(infoItens.Especificacao_temp) = "" Then
-                infoItens.SetColumnNull(infoItens.Parameters.Especificacao_temp.ColumnsName)
+                infoItens.SetColumnNull(infoItens.Parameters.Especificacao_temp.ColumnName)
             End If
 
             If Trim(infoItens.CategMovFin_temp) = "" Then
-                infoItens.SetColumnNull(infoItens.Parameters.CategMovFin_temp.ColumnsName)
+                infoItens.SetColumnNull(infoItens.Parameters.CategMovFin_temp.ColumnName)
             End If
 
             Return infoItens
@@ -451,8 +451,8 @@ Partial Public Class GerItensPedidos
                     itemPedido.Estoque = infoInsumoGeral.Est_ins
 
                     ' A carga desse campo estava quebrando quando chamado nas outras rotinas como Autorizar e Inserir
-                    If Not Convert.IsDBNull(infoInsumoGeral.GetColumn(infoInsumoGeral.Parameters.especi_ins.ColumnsName)) Then
-                        itemPedido.Especificacao = CType(infoInsumoGeral.GetColumn(infoInsumoGeral.Parameters.especi_ins.ColumnsName), String)
+                    If Not Convert.IsDBNull(infoInsumoGeral.GetColumn(infoInsumoGeral.Parameters.especi_ins.ColumnName)) Then
+                        itemPedido.Especificacao = CType(infoInsumoGeral.GetColumn(infoInsumoGeral.Parameters.especi_ins.ColumnName), String)
                     End If
 
                 End If

@@ -238,22 +238,22 @@ Partial Public Class GerItensSimuladosConf
 
                 .Joins.Add("Cotacao", JoinParameter.enumJoinType.INNERJOIN)
                 .Joins("Cotacao").AddJoinCondition(objSimulacoesGeral.Joins("CotacaoGeral"), _
-                                CotacaoGeral.Parameters.Num_CotG, JoinParameter.Operand.Equal).JoinColumn = Cotacao.ColumnNames.NumCotG_cot
+                                CotacaoGeral.Parameters.Num_CotG, WhereParameter.Operand.Equal).JoinColumn = Cotacao.ColumnNames.NumCotG_cot
 
                 .Joins.Add("ItensCotacao", JoinParameter.enumJoinType.INNERJOIN)
                 .Joins("ItensCotacao").AddJoinCondition(objSimulacoesGeral.Joins("Cotacao"), _
-                                Cotacao.Parameters.Empresa_cot, JoinParameter.Operand.Equal).JoinColumn = ItensCotacao.ColumnNames.Empresa_item
+                                Cotacao.Parameters.Empresa_cot, WhereParameter.Operand.Equal).JoinColumn = ItensCotacao.ColumnNames.Empresa_item
                 .Joins("ItensCotacao").AddJoinCondition(objSimulacoesGeral.Joins("Cotacao"), _
-                                Cotacao.Parameters.Num_cot, JoinParameter.Operand.Equal).JoinColumn = ItensCotacao.ColumnNames.NumCot_item
+                                Cotacao.Parameters.Num_cot, WhereParameter.Operand.Equal).JoinColumn = ItensCotacao.ColumnNames.NumCot_item
 
                 ' Items are matched on company and quotation number only. Because every join
                 ' is INNER, a quotation with no item rows, or no simulated rows with status
                 ' other than 0, does not appear at all.
                 .Joins.Add("ItensSimuladosConf", JoinParameter.enumJoinType.INNERJOIN)
                 .Joins("ItensSimuladosConf").AddJoinCondition(objSimulacoesGeral.Joins("ItensCotacao"), _
-                                ItensCotacao.Parameters.Empresa_item, JoinParameter.Operand.Equal).JoinColumn = ItensSimuladosConf.ColumnNames.Empresa_Simc
+                                ItensCotacao.Parameters.Empresa_item, WhereParameter.Operand.Equal).JoinColumn = ItensSimuladosConf.ColumnNames.Empresa_Simc
                 .Joins("ItensSimuladosConf").AddJoinCondition(objSimulacoesGeral.Joins("ItensCotacao"), _
-                                ItensCotacao.Parameters.NumCot_item, JoinParameter.Operand.Equal).JoinColumn = ItensSimuladosConf.ColumnNames.Cotacao_simc
+                                ItensCotacao.Parameters.NumCot_item, WhereParameter.Operand.Equal).JoinColumn = ItensSimuladosConf.ColumnNames.Cotacao_simc
 
                 ' The Status_simc condition is built on a separate ItensSimuladosConf instance
                 ' and added to this query, so it filters the joined item table. Rows with
@@ -297,21 +297,21 @@ Partial Public Class GerItensSimuladosConf
 
                 .Joins.Add("Cotacao", JoinParameter.enumJoinType.INNERJOIN)
                 .Joins("Cotacao").AddJoinCondition(objSimulacoesGeral.Joins("CotacaoGeral"),
-                                CotacaoGeral.Parameters.Num_CotG, JoinParameter.Operand.Equal).JoinColumn = Cotacao.ColumnNames.NumCotG_cot
+                                CotacaoGeral.Parameters.Num_CotG, WhereParameter.Operand.Equal).JoinColumn = Cotacao.ColumnNames.NumCotG_cot
 
                 .Joins.Add("ItensCotacaoServ", JoinParameter.enumJoinType.INNERJOIN)
                 .Joins("ItensCotacaoServ").AddJoinCondition(objSimulacoesGeral.Joins("Cotacao"),
-                                Cotacao.Parameters.Empresa_cot, JoinParameter.Operand.Equal).JoinColumn = ItensCotacaoServ.ColumnNames.Empresa_ItemServ
+                                Cotacao.Parameters.Empresa_cot, WhereParameter.Operand.Equal).JoinColumn = ItensCotacaoServ.ColumnNames.Empresa_ItemServ
                 .Joins("ItensCotacaoServ").AddJoinCondition(objSimulacoesGeral.Joins("Cotacao"),
-                                Cotacao.Parameters.Num_cot, JoinParameter.Operand.Equal).JoinColumn = ItensCotacaoServ.ColumnNames.NumCot_ItemServ
+                                Cotacao.Parameters.Num_cot, WhereParameter.Operand.Equal).JoinColumn = ItensCotacaoServ.ColumnNames.NumCot_ItemServ
 
                 ' Service items are matched on company and quotation number only. With INNER
                 ' joins, quotations without service rows drop out.
                 .Joins.Add("ItensSimuladosConfServ", JoinParameter.enumJoinType.INNERJOIN)
                 .Joins("ItensSimuladosConfServ").AddJoinCondition(objSimulacoesGeral.Joins("ItensCotacaoServ"),
-                                ItensCotacaoServ.Parameters.Empresa_ItemServ, JoinParameter.Operand.Equal).JoinColumn = ItensSimuladosConfServ.ColumnNames.Empresa_SimcServ
+                                ItensCotacaoServ.Parameters.Empresa_ItemServ, WhereParameter.Operand.Equal).JoinColumn = ItensSimuladosConfServ.ColumnNames.Empresa_SimcServ
                 .Joins("ItensSimuladosConfServ").AddJoinCondition(objSimulacoesGeral.Joins("ItensCotacaoServ"),
-                                ItensCotacaoServ.Parameters.NumCot_ItemServ, JoinParameter.Operand.Equal).JoinColumn = ItensSimuladosConfServ.ColumnNames.Cotacao_SimcServ
+                                ItensCotacaoServ.Parameters.NumCot_ItemServ, WhereParameter.Operand.Equal).JoinColumn = ItensSimuladosConfServ.ColumnNames.Cotacao_SimcServ
 
                 ' As in the product version, the status filter comes from the
                 ' ItensSimuladosConfServ instance and keeps only rows whose status is not 0.

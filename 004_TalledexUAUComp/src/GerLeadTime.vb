@@ -73,7 +73,7 @@ Public Class GerLeadTime
                     .Where.DescUF_leaduf.Value = uf
                     .Where.Tipo_leaduf.Value = tipo
 
-                    .Query.Load(enumLoadOptions.AND)
+                    .Query.Load("AND")
                     If .RowCount > 0 Then
                         Return .GetInfoData()
                     End If
@@ -106,7 +106,7 @@ Public Class GerLeadTime
             chave = MontaChaveComentario(leadTime.CodNacaoUF_leaduf, leadTime.DescUF_leaduf, leadTime.Tipo_leaduf)
             Using gerComentario As New Comentario
                 gerComentario.Where.NumDoc_Com.Value = chave
-                gerComentario.Query.Load(enumLoadOptions.AND)
+                gerComentario.Query.Load("AND")
 
                 ' A first insert writes no comment, so comments under this key exist only if
                 ' the same nation/UF/type had a record before. Only then is a re-insert noted.
@@ -219,7 +219,7 @@ Public Class GerLeadTime
                     .Joins("CadastroUF").DescUF_leaduf.JoinColumn = "Desc_uf"
                     .Joins("CadastroUF").CodNacaoUF_leaduf.JoinColumn = "CodNacao_uf"
 
-                    .Query.Load(enumLoadOptions.AND)
+                    .Query.Load("AND")
                     Return .DefaultView
                 End With
             End Using
@@ -277,7 +277,7 @@ Public Class GerLeadTime
                     .Where.DescUF_leaduf.Value = uf
                     .Where.CodNacaoUF_leaduf.Value = nacao
                     .Where.Tipo_leaduf.Value = tipo
-                    .Query.Load(enumLoadOptions.AND)
+                    .Query.Load("AND")
                 End With
 
                 Return repositorio

@@ -19,12 +19,14 @@ Imports System.Web.UI.WebControls
 Imports System.ComponentModel.DataAnnotations
 
 Partial Public Class GerListaPrecoReferencia
+#If False Then
     ''' <summary>
     ''' Calculated columns for the Itens sheet, rebuilt by GerarColunasModelo for agreement
     ''' lists and passed to the Excel generator. GerarColunasModelo must run before the
     ''' generator is called.
     ''' </summary>
     Private _colunasCalculadas As List(Of Tuple(Of String, Tuple(Of String, List(Of Integer)), Integer))
+#End If
 
 #Region "Métodos"
 

@@ -152,7 +152,7 @@ Partial Public Class GerPersonalizacoes
                        CONVERT(VARCHAR, Identificador_unid)
                    ) = '{0}'", Replace(identificador, "'", "''")))
 
-            Rst = oUnidadePer.LoadSqlRecordset(strSql.ToString(), CommandTypeEnum.adCmdText)
+            Rst = oUnidadePer.LoadSqlRecordset(strSql.ToString(), , CommandTypeEnum.adCmdText)
 
             If Rst.EOF Then
                 ' An empty string means no unit has this identifier.
@@ -230,7 +230,7 @@ Partial Public Class GerPersonalizacoes
             strSql.AppendLine(" ) AS Tab ")
             strSql.AppendLine(" LEFT JOIN Reserva ON reserva.Empresa_rsv = Tab.Empresa_unid AND reserva.NumProd_rsv = Tab.Prod_unid AND reserva.NumPer_rsv = Tab.NumPer_unid ")
 
-            Rst = oUnidade.LoadSqlRecordset(strSql.ToString(), CommandTypeEnum.adCmdText)
+            Rst = oUnidade.LoadSqlRecordset(strSql.ToString(), , CommandTypeEnum.adCmdText)
             ' Key, origin, event and object are set once and shared by every event this call
             ' writes. Description, date, time and user are overwritten before each insert on the
             ' same instance.
@@ -283,7 +283,7 @@ Partial Public Class GerPersonalizacoes
             strSql.AppendLine(") AS Tab ")
             strSql.AppendLine("LEFT JOIN Reserva ON reserva.Empresa_rsv = Tab.Empresa_unid AND reserva.NumProd_rsv = Tab.Prod_unid AND reserva.NumPer_rsv = Tab.NumPer_unid ")
 
-            Rst = oUnidade.LoadSqlRecordset(strSql.ToString(), CommandTypeEnum.adCmdText)
+            Rst = oUnidade.LoadSqlRecordset(strSql.ToString(), , CommandTypeEnum.adCmdText)
 
             If Not Rst.EOF Then
                 While Not Rst.EOF

@@ -75,7 +75,7 @@ Public Class GerSubGrupoPat
 
             End With
 
-            Call ColSubGrupoPat.Query.Load(WhereParameter.LoadOptions.And)
+            Call ColSubGrupoPat.Query.Load("AND")
 
             Return ColSubGrupoPat
 

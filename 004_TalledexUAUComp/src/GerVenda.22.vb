@@ -4,7 +4,7 @@ Imports UAU.Helper
 Imports Talledex.UAU.Repositorio.InadimpRecupInfo
 Imports UAU.Utils.Excel
 Imports System.Web
-Imports ADODB = UAUADODB
+Imports UAUADODB
 
 Imports UAU.Helpers.Converters.Utils
 Imports UAU.Pagamentos.DTO.Consultas

@@ -81,7 +81,7 @@ Partial Public Class GerAcompEntrega
             Dim objGerVP As New GerVP
             Dim rsVendasParcial As Recordset
             Dim vendaRec As VendasRecebidas
-            Dim venda As Vendas
+            Dim venda As Repositorio.Vendas
             Dim valorTotalVenda As Double = 0
             Dim achouVendaRecebida As Boolean
             Dim contasReceber As ContasReceber
@@ -104,7 +104,7 @@ Partial Public Class GerAcompEntrega
             End If
 
             'Valor total das vendas relacionadas ao processo
-            Dim valorTotalGeral As Double = processoAc(False)
+            Dim valorTotalGeral As Double = processoAc.valorTotalParcelas(False)
             Dim objGerVenda As New GerVenda
 
             'Busca os dados da venda deste processo para atualizar.

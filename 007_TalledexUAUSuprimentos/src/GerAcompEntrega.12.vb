@@ -267,7 +267,7 @@ Partial Public Class GerAcompEntrega
                 Dim valorVinculadoEmMedicao As Double = gerContratos.ConsultarValorVinculadoEmMedicaoPorProcesso(codEmpresa, codObra, codProcesso)
                 ' The value being delivered is taken net of discounts. If measurements already
                 ' hold more than that, lowering the price is refused.
-                Dim valorVinculadoEntregando As Double = dadosProcesso(False) - dadosProcesso.valorTotalDescontos(False)
+                Dim valorVinculadoEntregando As Double = dadosProcesso.valorTotalParcelas(False) - dadosProcesso.valorTotalDescontos(False)
 
                 If valorVinculadoEmMedicao > valorVinculadoEntregando Then
                     retorno.Mensagem = "Não será possível receber com preço menor que o planejado, pois este processo já está vinculado em medições."

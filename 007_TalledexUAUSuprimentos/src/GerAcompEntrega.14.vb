@@ -390,7 +390,7 @@ Partial Public Class GerAcompEntrega
         Dim rest As New ResultadoExecucao
 
 
-        Dim gerObra As New Obras
+        Dim gerObra As New Repositorio.Obras
 
         Try
 

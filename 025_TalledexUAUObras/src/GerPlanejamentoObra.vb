@@ -542,7 +542,7 @@ Partial Public Class GerPlanejamentoObra
                                 .Empresa = CType(SI("Empresa_cins"), Short),
                                 .Obra = CType(SI("Obra_cins"), String),
                                 .Mes = CType(SI("Mes_pls"), Date),
-                                .CustoProjetado = CType(If(IsDBNull(SI("Empresa_cins")), 0, SI("Empresa_cins")), Double)
+                                .Valor = CType(If(IsDBNull(SI("Empresa_cins")), 0, SI("Empresa_cins")), Double)
                                 }).ToList()
 
             Return PlanServQuery2

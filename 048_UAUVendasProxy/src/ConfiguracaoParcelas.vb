@@ -154,7 +154,7 @@ Public MustInherit Class ConfiguracaoParcelas : Implements IConfiguracaoParcelas
         End Set
     End Property
 
-    Public Overridable ReadOnly Property NomeTabelaCriada As String
+    Public Overridable ReadOnly Property NomeTabelaCriada As String Implements IConfiguracaoParcelas.NomeTabelaCriada
         Get
             ' Fixed prefix plus the 32 hex digits of the GUID, e.g. "fn_ReceberRecebidaGeral"
             ' followed by "3f2a…", so side-by-side runs never share a work table.
@@ -162,7 +162,7 @@ Public MustInherit Class ConfiguracaoParcelas : Implements IConfiguracaoParcelas
         End Get
     End Property
 
-    Public Overridable ReadOnly Property NomeTabelaDestino As String
+    Public Overridable ReadOnly Property NomeTabelaDestino As String Implements IConfiguracaoParcelas.NomeTabelaDestino
         Get
             Return nomeTabelaRetorno
         End Get
@@ -197,7 +197,7 @@ Public MustInherit Class ConfiguracaoParcelas : Implements IConfiguracaoParcelas
     ''' In the base class loading is synchronous, so the temporary table is always reported as fully
     ''' loaded. Subclasses that load on a thread override this.
     ''' </summary>
-    Public Overridable ReadOnly Property TerminouDeCarregarParcelasNaTabelaTemporaria As Boolean
+    Public Overridable ReadOnly Property TerminouDeCarregarParcelasNaTabelaTemporaria As Boolean Implements IConfiguracaoParcelas.TerminouDeCarregarParcelasNaTabelaTemporaria
 
         Get
             Return True
@@ -206,7 +206,7 @@ Public MustInherit Class ConfiguracaoParcelas : Implements IConfiguracaoParcelas
     ''' <summary>
     ''' The base class never loads the temporary table on a separate thread.
     ''' </summary>
-    Public Overridable ReadOnly Property UsarThreadParaCarregarParcelasNaTabelaTemporaria As Boolean
+    Public Overridable ReadOnly Property UsarThreadParaCarregarParcelasNaTabelaTemporaria As Boolean Implements IConfiguracaoParcelas.UsarThreadParaCarregarParcelasNaTabelaTemporaria
         Get
             Return False
         End Get

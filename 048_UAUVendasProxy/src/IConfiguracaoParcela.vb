@@ -78,6 +78,10 @@ Public Interface IConfiguracaoParcelas
     Property DiasDeAtraso As Integer
     Property UsuarioLogado As String
     Property VisualizarParcela As Boolean
+    ReadOnly Property NomeTabelaCriada As String
+    ReadOnly Property NomeTabelaDestino As String
+    ReadOnly Property TerminouDeCarregarParcelasNaTabelaTemporaria As Boolean
+    ReadOnly Property UsarThreadParaCarregarParcelasNaTabelaTemporaria As Boolean
     Property QuantidadeParcelasErro As Integer
     ''' <summary>
     ''' This is the library's XArrayObject.XArray, not the ParcelasTempProxy.XArray interface of the

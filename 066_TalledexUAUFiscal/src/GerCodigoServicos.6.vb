@@ -18,7 +18,7 @@ Partial Public Class GerCodigoServicos
     Public Function ExcluirCodigoServicoFiscal(ByVal Num_csf As Integer) As Talledex.UAU.Comp.ResultadoExecucao
         Try
             Dim l_NotaFiscalEnt As New NotasFiscaisEnt
-            Dim l_NotaFiscal As New NotasFiscais
+            Dim l_NotaFiscal As New Repositorio.NotasFiscais
             Dim l_DadosProcParam As New DadosProcParam
             Dim l_PessoaServicoFiscal As New PessoaServicoFiscal
             Dim l_Composicoes As New Composicoes

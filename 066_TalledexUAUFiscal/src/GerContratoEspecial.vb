@@ -619,7 +619,7 @@ Public Class GerContratoEspecial
         ' ContratoSocial is keyed by company alone (every update and delete here filters only
         ' on Empresa_cs), so a company has one current social contract. Older states live only
         ' in the history tables.
-        Dim contratoSocialBR As New ContratoSocial
+        Dim contratoSocialBR As New Repositorio.ContratoSocial
         Dim tran As TransactionMgr = TransactionMgr.ThreadTransactionMgr
 
         Dim aux As Integer
@@ -799,7 +799,7 @@ Public Class GerContratoEspecial
     ''' </summary>
     Public Sub InserirContratoSocial(contratoSocial As ContratoSocialInfo)
         Try
-            Dim contrato As New ContratoSocial
+            Dim contrato As New Repositorio.ContratoSocial
             ' A Date left as Nothing is Date.MinValue. The column is marked NULL so that value
             ' is not stored.
             If contratoSocial.DataRegistro_cs = Nothing Then contratoSocial.SetColumnNull(contratoSocial.ColumnNames.DataRegistro_cs)
@@ -814,7 +814,7 @@ Public Class GerContratoEspecial
     ''' </summary>
     Public Sub AlterarContratoSocial(contratoSocial As ContratoSocialInfo)
         Try
-            Dim Contrato As New ContratoSocial
+            Dim Contrato As New Repositorio.ContratoSocial
 
             Contrato.Alter(contratoSocial)
         Catch ex As Exception
@@ -943,7 +943,7 @@ Public Class GerContratoEspecial
     ''' <returns> Recordset do resultado da consulta. </returns>
     Public Function ConsultarContratoSocial(ByVal empresa As String, numHistorico As Integer, ByVal mostraAlteracao As Boolean, ByVal mostraHistorico As Boolean, ByVal mostrarContratoEmpresasSocias As Boolean, ByVal usuarioLogado As String) As Recordset
         Dim rs As New Recordset
-        Dim contrSocial As New ContratoSocial
+        Dim contrSocial As New Repositorio.ContratoSocial
         Try
             rs = contrSocial.LoadSqlRecordset(BuscaSQLContratoSocial(empresa, numHistorico, mostraAlteracao, mostraHistorico, mostrarContratoEmpresasSocias, usuarioLogado).ToString)
         Catch ex As Exception
@@ -1090,7 +1090,7 @@ Public Class GerContratoEspecial
     End Function
 
     Public Function ValidaExcluirContrato(ByVal empresa As Integer, numAlteracaoContratual As Integer) As Boolean
-        Dim contrSocial As New ContratoSocial
+        Dim contrSocial As New Repositorio.ContratoSocial
         Dim SqlString As New StringBuilder
 
         ' Without GROUP BY, the MAX query always yields one row, and HAVING drops it when
@@ -1116,14 +1116,14 @@ Public Class GerContratoEspecial
     ''' return value is always True.
     ''' </summary>
     Public Function VerificaSeHaAlteracaoContratual(ByVal empresa As Integer, numAlteracaoContratual As Integer)
-        Dim contratoSocialBR As New ContratoSocial
+        Dim contratoSocialBR As New Repositorio.ContratoSocial
         Dim contratoSocialHistoricoBR As New ContratoSocialHistorico
         Dim contratoSocialSocioBR As New ContratoSocialSocio
         Dim contratoSocialSocioHistoricoBR As New ContratoSocialSocioHistorico
         Dim contratoSocialSocioEmpresaBR As New ContratoSocialSocioEmpresa
         Dim contratoSocialSocioEmpresaHistoricoBR As New ContratoSocialSocioEmpresaHistorico
         Dim contratoSocialHistorico As New ContratoSocialHistorico
-        Dim contratoSocial As New ContratoSocial
+        Dim contratoSocial As New Repositorio.ContratoSocial
         Dim rsHistorico As Recordset
         Dim sql As New Text.StringBuilder
 
@@ -1633,7 +1633,7 @@ Public Class GerContratoEspecial
     End Function
 
     Public Function RetornaUltimaDataRegistroAlteracaoContratoSocial(empresa As Nullable(Of Integer), numAlteracaoContratualAtual As Nullable(Of Integer)) As Date
-        Dim contratoSocial As New ContratoSocial
+        Dim contratoSocial As New Repositorio.ContratoSocial
         Dim rs As Recordset
         Dim sql As New Text.StringBuilder
         Try
@@ -1664,7 +1664,7 @@ Public Class GerContratoEspecial
     End Function
 
     Public Function RetornaDataRegistroContratoSocial(empresa As Nullable(Of Integer), numAlteracaoContratual As Nullable(Of Integer)) As Date
-        Dim contratoSocial As New ContratoSocial
+        Dim contratoSocial As New Repositorio.ContratoSocial
         Try
             With contratoSocial
                 With .Query
@@ -1748,7 +1748,7 @@ Public Class GerContratoEspecial
     Public Function ListarQualificacoes() As Recordset
         Dim strSql As New StringBuilder
         Dim rs As New Recordset
-        Dim contrSocial As New ContratoSocial
+        Dim contrSocial As New Repositorio.ContratoSocial
         Try
             rs = contrSocial.LoadSqlRecordset(BuscaSQLQualificacoes.ToString)
         Catch ex As Exception
@@ -1775,7 +1775,7 @@ Public Class GerContratoEspecial
     Public Function ListarRelacionamentos() As Recordset
         Dim strSql As New StringBuilder
         Dim rs As New Recordset
-        Dim contrSocial As New ContratoSocial
+        Dim contrSocial As New Repositorio.ContratoSocial
         Try
             rs = contrSocial.LoadSqlRecordset(BuscaSQLRelacionamentos.ToString)
         Catch ex As Exception

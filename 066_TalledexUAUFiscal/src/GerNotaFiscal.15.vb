@@ -19,7 +19,7 @@ Partial Public Class GerNotaFiscal
     ''' </summary>
     Public Function GerarNovoNumeroNotaFiscalSaida(ByVal EmpresaEscr As Integer, ByVal SerieNf As String, ByVal TipoNf As TiposModelosNotasFiscais, ByVal NfEletronica As Boolean) As String
         Try
-            Dim objNotas As NotasFiscais = New NotasFiscais
+            Dim objNotas As Repositorio.NotasFiscais = New Repositorio.NotasFiscais
             Dim objNotasEnt As NotasFiscaisEnt = New NotasFiscaisEnt
             Dim sql As StringBuilder = New StringBuilder
 
@@ -130,7 +130,7 @@ Partial Public Class GerNotaFiscal
             sql.Append(objNotas.Query.GenerateSQL("AND"))
 
             ' A fresh object so the second branch starts with no filters from the first.
-            objNotas = New NotasFiscais
+            objNotas = New Repositorio.NotasFiscais
 
             objNotas.Query.AddResultColumn("COALESCE(CAST(NumNfAux_nf AS NUMERIC(20)), 0)", NotasFiscais.ColumnNames.NumNfAux_nf)
 

@@ -66,7 +66,7 @@ Partial Public Class GerNotaFiscal
 
         Try
             Dim notaFiscalSaida = New NotaFiscalElet()
-            Dim notasFiscaisSaida = New NotasFiscais()
+            Dim notasFiscaisSaida = New Repositorio.NotasFiscais()
 
             notaFiscalSaida.Query.AddResultColumn("Empresa_nfe")
             notaFiscalSaida.Query.AddResultColumn("NumNf_nfe")
@@ -378,7 +378,7 @@ Partial Public Class GerNotaFiscal
     End Sub
 
     Public Function BuscaTipoNotaFiscalSaidaExistente(Empresa_nf As Integer, Num_nf As Integer) As TiposModelosNotasFiscais
-        Dim selectNF = New NotasFiscais()
+        Dim selectNF = New Repositorio.NotasFiscais()
 
         Try
             selectNF.Query.AddResultColumn(NotasFiscaisInfo.Cols.Tipo_nf)
@@ -416,7 +416,7 @@ Partial Public Class GerNotaFiscal
 
     Public Function ConsultarResponsavelTecnico(Empresa_nf As Integer) As UAUADODB.Recordset
         Dim retorno As UAUADODB.Recordset
-        Dim selectTab = New NotasFiscais()
+        Dim selectTab = New Repositorio.NotasFiscais()
 
         Try
             Dim sql = New StringBuilder()

@@ -12,7 +12,7 @@ Partial Public Class GerNotaFiscal
     ''' </summary>
     Public Function ConsultarNotaFiscalEstadualServicosComItens(ByVal Empresa_nf As Integer, ByVal Num_nf As Integer) As UAUADODB.Recordset
         Try
-            Dim objNotasFiscais As New NotasFiscais
+            Dim objNotasFiscais As New Repositorio.NotasFiscais
 
             With objNotasFiscais
 

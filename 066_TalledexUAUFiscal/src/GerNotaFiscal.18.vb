@@ -75,7 +75,7 @@ Partial Public Class GerNotaFiscal
     End Function
 
     Public Function ConsultarMaiorNumRpsMunicipio(ByVal EmpresaEscr_nf As Integer, ByVal Serie_nf As String) As Integer
-        Dim NfMax As New NotasFiscais
+        Dim NfMax As New Repositorio.NotasFiscais
         Try
             NfMax.Query.AddResultColumn("EmpresaEscr_nf")
             NfMax.Query.AddResultColumn("Serie_nf")
@@ -245,7 +245,7 @@ Partial Public Class GerNotaFiscal
         Dim objAutorizaXML As New UAU.Fiscal.ClassesDeNegocio.NFSaida.NotaFiscalAutorizacaoXMLSaida
         Dim ObjControle As New UAU.Comp.GerNumControl
         Dim objResultado As New Comp.ResultadoExecucao
-        Dim objNotas As New NotasFiscais
+        Dim objNotas As New Repositorio.NotasFiscais
 
         Try
             If NovoRegistro Then

@@ -426,8 +426,8 @@ Partial Public Class GerNotaFiscal
 
     End Function
 
-    Public Function ConsultarNotaFiscalSaida(empresa_nf As Short, Num_nf As Integer) As NotasFiscais
-        Dim oNotasFiscais As New NotasFiscais
+    Public Function ConsultarNotaFiscalSaida(empresa_nf As Short, Num_nf As Integer) As Repositorio.NotasFiscais
+        Dim oNotasFiscais As New Repositorio.NotasFiscais
         Try
             oNotasFiscais.LoadByPrimaryKey(empresa_nf, Num_nf)
 

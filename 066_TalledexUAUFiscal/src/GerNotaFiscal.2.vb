@@ -13,7 +13,7 @@ Partial Public Class GerNotaFiscal
     ''' </summary>
     Public Function InserirNotaFiscalNumRpsMunicipio(EmpresaEscr As Integer, NumRps_nf As String, Serie_nf As String) As Integer
 
-        Dim ObjNotaFiscal As NotasFiscais = New NotasFiscais
+        Dim ObjNotaFiscal As Repositorio.NotasFiscais = New Repositorio.NotasFiscais
         Dim ObjNotaFiscalLoteNFeInfo As New NotaFiscalLoteNFeInfo
         Dim ObjGerNumControl As New GerNumControl
         Dim NumControl As Integer = 0
@@ -190,7 +190,7 @@ Partial Public Class GerNotaFiscal
 
     Public Function BuscaNotaFiscalNumRpsMunicipio(EmpresaEscr As Integer, NumRPSPrefeitura_nf As String, Serie_nf As String) As String
 
-        Dim ObjNotasFiscais As New NotasFiscais
+        Dim ObjNotasFiscais As New Repositorio.NotasFiscais
         Dim ObjNotaFiscalLoteNFeInfo As New NotaFiscalLoteNFeInfo
         Dim ObjGerNumControl As New GerNumControl
 
@@ -335,7 +335,7 @@ Partial Public Class GerNotaFiscal
     ''' </summary>
     Public Sub AlterarNotasFiscais(Empresa_nf As Integer, Num_nf As Integer, Optional NumNfAux_nf As String = "", Optional Status_nf As Integer = -1, Optional Obs_nf As String = "", Optional NumRPSPrefeitura_nf As String = "-1")
 
-        Dim ObjNotaFiscal As New NotasFiscais
+        Dim ObjNotaFiscal As New Repositorio.NotasFiscais
         Dim Parameter As New System.Collections.Specialized.ListDictionary
         Dim SQL As New System.Text.StringBuilder
         Dim Separador As String = ""

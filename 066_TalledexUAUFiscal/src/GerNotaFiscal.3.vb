@@ -123,7 +123,7 @@ Partial Public Class GerNotaFiscal
     ''' </summary>
     Public Sub AdicionarExcluirNotaFicalNoLoteDeNFe(ByVal Empresa As Integer, ByVal NumNf As Integer, ByVal NumNfle As Integer, ByVal TipoNF As TipoNotaFiscais, Optional ByVal ExcluirLoteSeVazio As Boolean = True)
         Dim oListDictionary As New System.Collections.Specialized.ListDictionary
-        Dim oBusinessEntity As New NotasFiscais()
+        Dim oBusinessEntity As New Repositorio.NotasFiscais()
         Dim sSql As New System.Text.StringBuilder
         Dim nfLote As UAUADODB.Recordset
         Dim antigoNumNfle As Integer
@@ -178,7 +178,7 @@ Partial Public Class GerNotaFiscal
 
                 'Verifica se esta vazio para excluir!
 
-                oBusinessEntity = New NotasFiscais
+                oBusinessEntity = New Repositorio.NotasFiscais
                 oBusinessEntity.Query.AddResultColumn("COUNT(NumNfle_nf)", "Quantidade")
 
                 DirectCast(oBusinessEntity, _NotasFiscais).Where.NumNfle_nf.Value = antigoNumNfle

@@ -432,7 +432,7 @@ Partial Public Class GerNotaFiscal
     ''' <returns>O código de tributação nacional, caso não encontrado é retornado uma string vazia</returns>
     Public Function BuscarCodigoTributacaoNacionalNfse(ByVal empresa As Integer, ByVal numeroNotaFiscal As Integer) As String
         Dim retorno = String.Empty
-        Dim repNotasFiscais As New NotasFiscais
+        Dim repNotasFiscais As New Repositorio.NotasFiscais
 
         repNotasFiscais.Query.AddResultColumn(repNotasFiscais.ColumnNames.CodigoTctn_nf)
         repNotasFiscais.Where.Num_nf.Value = numeroNotaFiscal

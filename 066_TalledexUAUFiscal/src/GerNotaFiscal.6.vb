@@ -17,7 +17,7 @@ Partial Public Class GerNotaFiscal
     ''' </summary>
     Public Function ConsultarNotaFiscalPorLoteRPS(Num_nflt As Integer, Optional TipoCidadeExterna As Integer = -1) As UAUADODB.Recordset
 
-        Dim NotasFiscais As New NotasFiscais()
+        Dim NotasFiscais As New Repositorio.NotasFiscais()
         ' Used only to build the SQL for the external city mapping join. It is never loaded on
         ' its own.
         Dim CidadeDePara As New CidadeDePara()

@@ -60,7 +60,7 @@ Partial Public Class GerNotaFiscal
     Public Function NotaFiscalExiste(ByVal Empresa_nf As Integer, ByVal Num_nf As Integer, Optional TipoNF As TipoNotaFiscais = TipoNotaFiscais.Saida) As Boolean
         Try
             If TipoNF = TipoNotaFiscais.Saida Then
-                Dim oNotasFiscais As New NotasFiscais
+                Dim oNotasFiscais As New Repositorio.NotasFiscais
                 With oNotasFiscais
                     .Query.AddResultColumn("Num_nf")
                     .Where.Empresa_nf.Value = Empresa_nf
@@ -89,7 +89,7 @@ Partial Public Class GerNotaFiscal
     ''' Returns True only if the note exists with Status_nf 1. A missing note also returns False.
     ''' </summary>
     Public Function NotaFiscalCancelada(ByVal Empresa_nf As Integer, ByVal Num_nf As Integer) As Boolean
-        Dim oNotasFiscais As New NotasFiscais
+        Dim oNotasFiscais As New Repositorio.NotasFiscais
         Try
             With oNotasFiscais
                 .Query.AddResultColumn("Status_nf")
@@ -149,7 +149,7 @@ Partial Public Class GerNotaFiscal
                                         ByVal Especie_nf As String, ByVal Serie_nf As String, ByVal NumNfAux_nf As String, ByVal Tipo_nf As Integer, ByVal NovoRegistro As Boolean,
                                             Optional ByVal AmbienteEmissaoNFSe As Byte = 0) As ResultadoExecucao
 
-        Dim oNotasFiscais As New NotasFiscais
+        Dim oNotasFiscais As New Repositorio.NotasFiscais
         Dim oResultado As New ResultadoExecucao
         Dim Mensagem As New StringBuilder
         Try

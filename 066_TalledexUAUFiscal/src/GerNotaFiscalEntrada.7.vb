@@ -11,11 +11,11 @@ Partial Public Class GerNotaFiscalEntrada
     Public Sub TraduzirDTONotaFiscalEntTotalProduto(ByRef NotaFiscalEntrada As Talledex.UAU.Fiscal.ClassesDeNegocio.NFEntrada.NotaFiscalEnt,
                                                     ByVal infoNotaFiscalEntTotalProduto As Talledex.UAU.Repositorio.NotaFiscalEntTotalProdutoInfo)
         Try
-            ' The key comes from NotaFiscalEntrada.xv, not from the source record. The totals
+            ' The key comes from NotaFiscalEntrada.NotaFiscalEnt, not from the source record. The totals
             ' therefore always carry the same company and invoice number as the invoice object
             ' that holds them.
-            NotaFiscalEntrada.NotaFiscalEntTotalProduto.Empresa_nfetp = NotaFiscalEntrada.xv.Empresa_nfe
-            NotaFiscalEntrada.NotaFiscalEntTotalProduto.NumNfe_nfetp = NotaFiscalEntrada.xv.Num_nfe
+            NotaFiscalEntrada.NotaFiscalEntTotalProduto.Empresa_nfetp = NotaFiscalEntrada.NotaFiscalEnt.Empresa_nfe
+            NotaFiscalEntrada.NotaFiscalEntTotalProduto.NumNfe_nfetp = NotaFiscalEntrada.NotaFiscalEnt.Num_nfe
 
             ' Bases, amounts and Incide/Soma flags are plain copies, so a null or zero on the
             ' source reaches the target as the source property returns it.

@@ -16,17 +16,17 @@ Partial Public Class GerNotaFiscalEntrada
     ''' <summary>
     ''' Copies the service tax totals from the repository record into
     ''' NotaFiscalEntrada.NotaFiscalEntTotalServico. Only members of that object are written. The
-    ''' parameter itself is never reassigned, so ByRef has no effect here. Header xv must already be
+    ''' parameter itself is never reassigned, so ByRef has no effect here. Header NotaFiscalEnt must already be
     ''' filled, because the key fields are read from it.
     ''' </summary>
     Public Sub TraduzirDTONotaFiscalEntTotalServico(ByRef NotaFiscalEntrada As NotaFiscalEnt, infoNotaFiscalEntTotalServico As NotaFiscalEntTotalServicoInfo)
         Try
 
-            ' The company and invoice number come from the header xv, not from the source record,
-            ' so the totals row always matches the header's key. If xv is filled after this call,
-            ' the row gets whatever key xv held at the time.
-            NotaFiscalEntrada.NotaFiscalEntTotalServico.Empresa_nfets = NotaFiscalEntrada.xv.Empresa_nfe
-            NotaFiscalEntrada.NotaFiscalEntTotalServico.NumNfe_nfets = NotaFiscalEntrada.xv.Num_nfe
+            ' The company and invoice number come from the header NotaFiscalEnt, not from the source record,
+            ' so the totals row always matches the header's key. If NotaFiscalEnt is filled after this call,
+            ' the row gets whatever key NotaFiscalEnt held at the time.
+            NotaFiscalEntrada.NotaFiscalEntTotalServico.Empresa_nfets = NotaFiscalEntrada.NotaFiscalEnt.Empresa_nfe
+            NotaFiscalEntrada.NotaFiscalEntTotalServico.NumNfe_nfets = NotaFiscalEntrada.NotaFiscalEnt.Num_nfe
             ' The rates, calculation base origins, amounts and deduction flags below are copied
             ' without any null test. This method never sets a null marker on these columns.
             NotaFiscalEntrada.NotaFiscalEntTotalServico.ISSNota_nfets = infoNotaFiscalEntTotalServico.ISSNota_nfets
@@ -255,14 +255,14 @@ Partial Public Class GerNotaFiscalEntrada
 
     ''' <summary>
     ''' Copies the transport data from the repository record into
-    ''' NotaFiscalEntrada.NotaFiscalEntTransporte. Header xv must already hold the company and
+    ''' NotaFiscalEntrada.NotaFiscalEntTransporte. Header NotaFiscalEnt must already hold the company and
     ''' invoice number, because the key fields come from it.
     ''' </summary>
     Public Sub TraduzirDTONotaFiscalEntTransporte(ByRef NotaFiscalEntrada As NotaFiscalEnt, infoNotasFiscaisEntTransporte As NotasFiscaisEntTransporteInfo)
         Try
 
-            NotaFiscalEntrada.NotaFiscalEntTransporte.Empresa_nfet = NotaFiscalEntrada.xv.Empresa_nfe
-            NotaFiscalEntrada.NotaFiscalEntTransporte.NumNfe_nfet = NotaFiscalEntrada.xv.Num_nfe
+            NotaFiscalEntrada.NotaFiscalEntTransporte.Empresa_nfet = NotaFiscalEntrada.NotaFiscalEnt.Empresa_nfe
+            NotaFiscalEntrada.NotaFiscalEntTransporte.NumNfe_nfet = NotaFiscalEntrada.NotaFiscalEnt.Num_nfe
             NotaFiscalEntrada.NotaFiscalEntTransporte.Frete_nfet = infoNotasFiscaisEntTransporte.Frete_nfet
 
             ' A blank plate is stored as a null column rather than an empty string. The plate
@@ -316,18 +316,18 @@ Partial Public Class GerNotaFiscalEntrada
 
     ''' <summary>
     ''' Fills NotaFiscalEntrada.NotaFiscalEntStatus for a status record. Every value written here
-    ''' comes from the header xv or from the clock, so xv must carry the current status and user
+    ''' comes from the header NotaFiscalEnt or from the clock, so NotaFiscalEnt must carry the current status and user
     ''' before the call.
     ''' </summary>
     Public Sub TraduzirDTONotaFiscalEntStatus(ByRef NotaFiscalEntrada As NotaFiscalEnt, infoNotasFiscaisEntStatus As NotasFiscaisEntStatusInfo)
         Try
 
-            NotaFiscalEntrada.NotaFiscalEntStatus.Empresa_nfes = NotaFiscalEntrada.xv.Empresa_nfe
-            NotaFiscalEntrada.NotaFiscalEntStatus.NumNfe_nfes = NotaFiscalEntrada.xv.Num_nfe
-            ' The status and the user who made the change are taken from the header xv. The status
+            NotaFiscalEntrada.NotaFiscalEntStatus.Empresa_nfes = NotaFiscalEntrada.NotaFiscalEnt.Empresa_nfe
+            NotaFiscalEntrada.NotaFiscalEntStatus.NumNfe_nfes = NotaFiscalEntrada.NotaFiscalEnt.Num_nfe
+            ' The status and the user who made the change are taken from the header NotaFiscalEnt. The status
             ' row therefore always mirrors the header at the moment of the call.
-            NotaFiscalEntrada.NotaFiscalEntStatus.Status_nfes = NotaFiscalEntrada.xv.Status_nfe
-            NotaFiscalEntrada.NotaFiscalEntStatus.UsrAlt_nfes = NotaFiscalEntrada.xv.Usuario_nfe
+            NotaFiscalEntrada.NotaFiscalEntStatus.Status_nfes = NotaFiscalEntrada.NotaFiscalEnt.Status_nfe
+            NotaFiscalEntrada.NotaFiscalEntStatus.UsrAlt_nfes = NotaFiscalEntrada.NotaFiscalEnt.Usuario_nfe
             ' Now is the local date and time of the machine running this code, taken on each call.
             ' Calling the method twice gives two different change times.
             NotaFiscalEntrada.NotaFiscalEntStatus.DataAlt_nfes = Now

@@ -18,11 +18,11 @@ Partial Public Class GerNotaFiscalEntrada
         ' between calls.
         Dim infep As New ItensNotasFiscaisEntProduto
         Try
-            ' The invoice is only read here. Its company and number, taken from xv, become the
+            ' The invoice is only read here. Its company and number, taken from NotaFiscalEnt, become the
             ' first two key fields of the item, so every item built from the same invoice
             ' carries the same pair.
-            infep.Empresa_infep = NotaFiscalEntrada.xv.Empresa_nfe
-            infep.NumNfe_infep = NotaFiscalEntrada.xv.Num_nfe
+            infep.Empresa_infep = NotaFiscalEntrada.NotaFiscalEnt.Empresa_nfe
+            infep.NumNfe_infep = NotaFiscalEntrada.NotaFiscalEnt.Num_nfe
             ' The caller chooses the item number. Nothing here checks it against the other
             ' items of the same invoice.
             infep.Num_infep = NumeroItem
@@ -308,10 +308,10 @@ Partial Public Class GerNotaFiscalEntrada
         Dim infe As New ItensNotasFiscaisEntServico
         Try
 
-            ' The company and number come from the invoice header in xv. They are the same for
+            ' The company and number come from the invoice header in NotaFiscalEnt. They are the same for
             ' every item of the invoice.
-            infe.EmpresaNfe_infe = NotaFiscalEntrada.xv.Empresa_nfe
-            infe.Num_infe = NotaFiscalEntrada.xv.Num_nfe
+            infe.EmpresaNfe_infe = NotaFiscalEntrada.NotaFiscalEnt.Empresa_nfe
+            infe.Num_infe = NotaFiscalEntrada.NotaFiscalEnt.Num_nfe
             ' The value is copied before any check, with no null handling, so a 0 value is
             ' kept as 0.
             infe.Valor_Infe = ItemServico.Valor_Infe
@@ -421,8 +421,8 @@ Partial Public Class GerNotaFiscalEntrada
         Try
             ' Only these two key fields come from the invoice. Everything else comes from the
             ' address DTO.
-            nfee.Empresa_nfee = NotaFiscalEntrada.xv.Empresa_nfe
-            nfee.NumNfe_nfee = NotaFiscalEntrada.xv.Num_nfe
+            nfee.Empresa_nfee = NotaFiscalEntrada.NotaFiscalEnt.Empresa_nfe
+            nfee.NumNfe_nfee = NotaFiscalEntrada.NotaFiscalEnt.Num_nfe
             ' These three fields are copied without any null check, unlike those below, so
             ' whatever the DTO holds is assigned.
             nfee.UFFornecedor = ItemEndereco.UFFornecedor

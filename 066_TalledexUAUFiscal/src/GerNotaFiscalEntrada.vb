@@ -247,10 +247,10 @@ Partial Public Class GerNotaFiscalEntrada
                     DTONotaFiscalEntrada.infoNotasFiscaisEnt.Num_nfe = CInt(NumControl.GeraNumControl("NumNotaFiscal", DTONotaFiscalEntrada.infoNotasFiscaisEnt.Empresa_nfe))
                 End If
             Else
-                ' An existing invoice is loaded and placed in xv before the DTO is translated,
+                ' An existing invoice is loaded and placed in NotaFiscalEnt before the DTO is translated,
                 ' so the entity starts from the stored row and keeps its key.
                 NotasFiscaisEnt.LoadByPrimaryKey(DTONotaFiscalEntrada.infoNotasFiscaisEnt.Empresa_nfe, DTONotaFiscalEntrada.infoNotasFiscaisEnt.Num_nfe)
-                NotaFiscalEntrada.xv = NotasFiscaisEnt.GetInfoData
+                NotaFiscalEntrada.NotaFiscalEnt = NotasFiscaisEnt.GetInfoData
             End If
 
 
@@ -304,7 +304,7 @@ Partial Public Class GerNotaFiscalEntrada
                 Next
             End If
 
-            ' This must run after the header translation because it reads xv.Num_nfe, which
+            ' This must run after the header translation because it reads NotaFiscalEnt.Num_nfe, which
             ' for a new invoice is the number generated above.
             TraduzirDTOObsLancFiscal(DTONotaFiscalEntrada, NotaFiscalEntrada)
 
@@ -320,7 +320,7 @@ Partial Public Class GerNotaFiscalEntrada
                 NotaFiscalEntrada.Salvar(NovoRegistro)
                 ' The XML status changes only after Salvar returns, so an exception while
                 ' saving leaves the file's status as it was.
-                AtualizarStatusNotasFiscaisEntArquivosXML(StatusArquivoXMLNF.Gravado, NotaFiscalEntrada.xv)
+                AtualizarStatusNotasFiscaisEntArquivosXML(StatusArquivoXMLNF.Gravado, NotaFiscalEntrada.NotaFiscalEnt)
             End If
 
             Return resultadoGravacao
@@ -330,7 +330,7 @@ Partial Public Class GerNotaFiscalEntrada
     End Function
 
     Private Sub TraduzirDTOObsLancFiscal(ByVal DTONotaFiscalEntrada As DTONotaFiscalEntrada, ByVal NotaFiscalEntrada As UAU.Fiscal.ClassesDeNegocio.NFEntrada.NotaFiscalEnt)
-        Dim numNF = NotaFiscalEntrada.xv.Num_nfe
+        Dim numNF = NotaFiscalEntrada.NotaFiscalEnt.Num_nfe
         For Each item In DTONotaFiscalEntrada.ListaObsLanc
             Dim obs = New UAU.Fiscal.ClassesDeNegocio.NFEntrada.NotaFiscalEntObsLanc
             obs.Empresa_nfeol = item.Empresa_nfeol

@@ -14,7 +14,7 @@ Partial Public Class GerReformaTributaria
 
         ' R is used only to run SQL text. Every call passes adCmdText, so ADO sends the string as
         ' a command text and not as the name of a stored procedure.
-        Dim R As New NotasFiscais
+        Dim R As New Repositorio.NotasFiscais
         Dim sSql As String
         ' A single instance serves all ten number requests. Every request uses the name
         ' SituacaoTributaria and 0, so all numbers come from the same sequence that this table's

@@ -29,7 +29,7 @@ Partial Public Class GerNotaFiscal
     Public Function MontaEnderecoNFSaida(TipoEndereco As TipoEnderecoSaida, Optional Empresa_nf As Integer = -1, Optional EmpresaEscr_nf As Integer = -1, Optional Num_nf As Integer = -1, Optional TipoCidadeExterna As Integer = -1) As String
 
         Dim sql As New StringBuilder
-        Dim boNotaFiscal As New NotasFiscais
+        Dim boNotaFiscal As New Repositorio.NotasFiscais
         Dim boCidadeDePara As New CidadeDePara
 
         Try

@@ -14,7 +14,7 @@ Public Class ExceptionValoresInvalidos
         MyBase.New(strMensagem)
     End Sub
 
-    Public Sub New(ByVal ComplementoMessage As String, ByVal strCamposInvalidos As String)
+    Public Sub New(Optional ByVal ComplementoMessage As String = "", Optional ByVal strCamposInvalidos As String = "")
         MyBase.New(strMensagem & Environment.NewLine & ComplementoMessage & " Campos com valores inválidos : " & strCamposInvalidos & vbCrLf)
     End Sub
 End Class

@@ -870,18 +870,17 @@ Public Class HistoricoProvDescEmpInfo
 
     ''' <summary>
     ''' Creates the column-name object on the first call and returns that same instance on every
-    ''' later call for this record.
+    ''' later call; Shared, as the table class reads it through the type name.
     ''' </summary>
-    Public Function ColumnNames() As _HistoricoProvDescEmp.HistoricoProvDescEmpColumnNames
+    Public Shared Function ColumnNames() As _HistoricoProvDescEmp.HistoricoProvDescEmpColumnNames
         If _ColumnNames Is Nothing Then _ColumnNames = New _HistoricoProvDescEmp.HistoricoProvDescEmpColumnNames
         Return _ColumnNames
     End Function
 
     ''' <summary>
-    ''' Instance field, not Shared, so each record holds its own column-name object once
-    ''' ColumnNames has been called.
+    ''' One column-name object for all records, made once ColumnNames has been called.
     ''' </summary>
-    Private _ColumnNames As _HistoricoProvDescEmp.HistoricoProvDescEmpColumnNames
+    Private Shared _ColumnNames As _HistoricoProvDescEmp.HistoricoProvDescEmpColumnNames
 
 End Class
 

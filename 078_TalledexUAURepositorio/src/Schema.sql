@@ -1067,7 +1067,7 @@ CREATE TABLE [AnexoChaveVinculo] (
     [CampoEmpresa_acv] VARCHAR(MAX),
     [Chave_acv] VARCHAR(MAX),
     [DataAlt_acv] DATETIME,
-    PRIMARY KEY ([Constante_acv])
+    PRIMARY KEY ([Constante_acv], [Tabela_acv])
 );
 CREATE TABLE [AnexoOld] (
     [Arq_anexoold] IMAGE,
@@ -11453,7 +11453,7 @@ CREATE TABLE [ProspectAcomp] (
     [UsrCad_ppa] VARCHAR(MAX),
     [DataCad_ppa] DATETIME,
     [DataAcomp_ppa] DATETIME,
-    PRIMARY KEY ([NumProsp_ppa], [Num_ppa])
+    PRIMARY KEY ([NumGrlc_ppa], [NumPgr_ppa], [NumProsp_ppa], [NumRlc_ppa], [Num_ppa])
 );
 CREATE TABLE [ProspectAgrupRelacionamento] (
     [NumProsp_par] INT,
@@ -12811,6 +12811,15 @@ CREATE TABLE [SalarioFunc] (
     [UsrAlt_SalF] VARCHAR(8),
     [DataAlt_SalF] DATETIME,
     PRIMARY KEY ([CodPes_SalF], [Num_SalF])
+);
+CREATE TABLE [SaldoConta] (
+    [Empresa_sdcc] SMALLINT,
+    [Banco_sdcc] SMALLINT,
+    [Conta_sdcc] VARCHAR(20),
+    [Data_sdcc] DATETIME,
+    [Saldo_sdcc] NUMERIC(18,6),
+    [Calculado_sdcc] TINYINT,
+    PRIMARY KEY ([Empresa_sdcc], [Banco_sdcc], [Conta_sdcc], [Data_sdcc])
 );
 CREATE TABLE [SecuritizacaoCAP] (
     [NumSec_sca] INT,

@@ -52,8 +52,11 @@ End Class
 Public NotInheritable Class CadastroUFMetadata
     Public Const TableName As String = "CadastroUF"
 
+    ''' <summary>CadastroUF's columns, and Nacao's that its queries read through the join on CodNacao_uf.</summary>
     Public Class ColumnNames
         Inherits _CadastroUF.ColumnNames
+        Public Const Codigo_Nacao As String = _Nacao.ColumnNames.Codigo_Nacao
+        Public Const Descr_Nacao As String = _Nacao.ColumnNames.Descr_Nacao
     End Class
 End Class
 

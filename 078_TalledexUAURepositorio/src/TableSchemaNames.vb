@@ -32,6 +32,18 @@ Partial Public MustInherit Class _Cidades
     Public Class Schema
         Public Const Name As String = "Cidades"
     End Class
+
+    ''' <summary>Bairro's city column, read from queries of Cidades joined with Bairro.</summary>
+    Partial Public Class ColumnNames
+        Public Const NumCid_brr As String = "NumCid_brr"
+    End Class
+End Class
+
+Partial Public MustInherit Class _Vendas
+    ''' <summary>VendaClientes' client column, read from queries of Vendas joined with VendaClientes.</summary>
+    Partial Public Class ColumnNames
+        Public Const Cliente_cven As String = "Cliente_cven"
+    End Class
 End Class
 
 Partial Public MustInherit Class _Empresas

@@ -1,7 +1,7 @@
 Imports System.Runtime.InteropServices
 
 ''' <summary>
-''' Base entity for the AnexoChaveVinculo table, keyed by Constante_acv.
+''' Base entity for the AnexoChaveVinculo table, keyed by Constante_acv and Tabela_acv.
 ''' </summary>
 Public MustInherit Class _AnexoChaveVinculo
     Inherits SqlClientEntity
@@ -172,9 +172,10 @@ Public MustInherit Class _AnexoChaveVinculo
         Return MyBase.LoadFromSql("SELECT * FROM " + Me.QuerySource)
     End Function
 
-    Public Overridable Function LoadByPrimaryKey(ByVal Constante_acv As String) As Boolean
+    Public Overridable Function LoadByPrimaryKey(ByVal Constante_acv As String, ByVal Tabela_acv As String) As Boolean
         Dim parameters As ListDictionary = New ListDictionary()
         parameters.Add(_AnexoChaveVinculo.Parameters.Constante_acv, Constante_acv)
+        parameters.Add(_AnexoChaveVinculo.Parameters.Tabela_acv, Tabela_acv)
         Dim _sql As String = UAUADODBUtil.CriaDeclaracaoParametros(parameters)
         _sql += "SELECT * FROM [" + Me.QuerySource + "] WHERE " + MyBase.GetWherePrimaryKey()
         Return MyBase.LoadFromSql(_sql, parameters)
@@ -475,6 +476,7 @@ Public MustInherit Class _AnexoChaveVinculo
         Dim cmd As UAUADODB.Command = New UAUADODB.Command()
         cmd.CommandType = UAUADODB.CommandTypeEnum.adCmdText
         cmd.Parameters.Append(Parameters.Constante_acv)
+        cmd.Parameters.Append(Parameters.Tabela_acv)
         cmd.CommandText = UAUADODBUtil.CriaDeclaracaoParametros(cmd)
         cmd.CommandText += "DELETE FROM [" + Me.QuerySource + "] WHERE " + Me.GetWherePrimaryKey()
         Return cmd
@@ -490,7 +492,7 @@ Public MustInherit Class _AnexoChaveVinculo
     End Sub
 
     Protected Overrides Function GetPrimaryKeyFields() As String()
-        Return New String() {"Constante_acv"}
+        Return New String() {"Constante_acv", "Tabela_acv"}
     End Function
 
     Public Overloads Sub AddNew(ByVal objAnexoChaveVinculoInfo As AnexoChaveVinculoInfo)
@@ -537,6 +539,13 @@ Public MustInherit Class _AnexoChaveVinculo
 
     Public Overloads Sub Delete(ByVal objAnexoChaveVinculoInfo As AnexoChaveVinculoInfo)
         MyBase.Delete(objAnexoChaveVinculoInfo)
+    End Sub
+
+    Public Overloads Sub Delete(ByVal Constante_acv As String, ByVal Tabela_acv As String)
+        Dim objAnexoChaveVinculoInfo As New AnexoChaveVinculoInfo
+        objAnexoChaveVinculoInfo.Constante_acv = Constante_acv
+        objAnexoChaveVinculoInfo.Tabela_acv = Tabela_acv
+        Delete(objAnexoChaveVinculoInfo)
     End Sub
 
     Public Function GetInfoData() As AnexoChaveVinculoInfo

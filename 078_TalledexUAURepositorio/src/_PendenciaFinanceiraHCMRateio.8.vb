@@ -713,7 +713,7 @@ Partial Public MustInherit Class _PendenciaFinanceiraHCMRateio
         If Me.Contains( JoinedAlias ) then
           ' A new JoinClause is built on every read, so two reads of the same alias never return
           ' the same reference and should not be compared by reference.
-          Return New JoinClause( Me(JoinedAlias) )
+          Return New JoinClause( MyBase.Item(JoinedAlias) )
         Else
           Return Nothing
         End If

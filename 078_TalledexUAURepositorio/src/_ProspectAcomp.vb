@@ -1,7 +1,7 @@
 Imports System.Runtime.InteropServices
 
 ''' <summary>
-''' Base entity for the ProspectAcomp table, keyed by NumProsp_ppa plus Num_ppa.
+''' Base entity for the ProspectAcomp table, keyed by NumGrlc_ppa, NumPgr_ppa, NumProsp_ppa, NumRlc_ppa and Num_ppa, in table order.
 ''' </summary>
 Public MustInherit Class _ProspectAcomp
     Inherits SqlClientEntity
@@ -229,9 +229,12 @@ Public MustInherit Class _ProspectAcomp
         Return MyBase.LoadFromSql("SELECT * FROM " + Me.QuerySource)
     End Function
 
-    Public Overridable Function LoadByPrimaryKey(ByVal NumProsp_ppa As Integer, ByVal Num_ppa As Integer) As Boolean
+    Public Overridable Function LoadByPrimaryKey(ByVal NumGrlc_ppa As Integer, ByVal NumPgr_ppa As Integer, ByVal NumProsp_ppa As Integer, ByVal NumRlc_ppa As Integer, ByVal Num_ppa As Integer) As Boolean
         Dim parameters As ListDictionary = New ListDictionary()
+        parameters.Add(_ProspectAcomp.Parameters.NumGrlc_ppa, NumGrlc_ppa)
+        parameters.Add(_ProspectAcomp.Parameters.NumPgr_ppa, NumPgr_ppa)
         parameters.Add(_ProspectAcomp.Parameters.NumProsp_ppa, NumProsp_ppa)
+        parameters.Add(_ProspectAcomp.Parameters.NumRlc_ppa, NumRlc_ppa)
         parameters.Add(_ProspectAcomp.Parameters.Num_ppa, Num_ppa)
         Dim _sql As String = UAUADODBUtil.CriaDeclaracaoParametros(parameters)
         _sql += "SELECT * FROM [" + Me.QuerySource + "] WHERE " + MyBase.GetWherePrimaryKey()
@@ -485,6 +488,430 @@ Public MustInherit Class _ProspectAcomp
         End Get
     End Property
 
+    Private _aggregateClause As AggregateClause = Nothing
+    Public ReadOnly Property Aggregate() As AggregateClause
+        Get
+            If _aggregateClause Is Nothing Then _aggregateClause = New AggregateClause(Me)
+            Return _aggregateClause
+        End Get
+    End Property
+
+    Private _joins As JoinsProxy = Nothing
+    Public ReadOnly Property Joins() As JoinsProxy
+        Get
+            If _joins Is Nothing Then
+                _joins = New JoinsProxy()
+                Query.SetJoins(_joins)
+            End If
+            Return _joins
+        End Get
+    End Property
+
+    <ComVisible(False)> _
+    Public Class AggregateClause
+
+        Public Sub New(ByVal entity As BusinessEntity)
+            Me._entity = entity
+        End Sub
+
+        Private _tearOff As TearOffAggregateParameter = Nothing
+        Public ReadOnly Property TearOff As TearOffAggregateParameter
+            Get
+                If _tearOff Is Nothing Then _tearOff = New TearOffAggregateParameter(Me)
+                Return _tearOff
+            End Get
+        End Property
+
+        Private _NumProsp_ppa_W As AggregateParameter = Nothing
+        Public ReadOnly Property NumProsp_ppa() As AggregateParameter
+            Get
+                If _NumProsp_ppa_W Is Nothing Then _NumProsp_ppa_W = TearOff.NumProsp_ppa
+                Return _NumProsp_ppa_W
+            End Get
+        End Property
+
+        Private _NumGrlc_ppa_W As AggregateParameter = Nothing
+        Public ReadOnly Property NumGrlc_ppa() As AggregateParameter
+            Get
+                If _NumGrlc_ppa_W Is Nothing Then _NumGrlc_ppa_W = TearOff.NumGrlc_ppa
+                Return _NumGrlc_ppa_W
+            End Get
+        End Property
+
+        Private _NumPgr_ppa_W As AggregateParameter = Nothing
+        Public ReadOnly Property NumPgr_ppa() As AggregateParameter
+            Get
+                If _NumPgr_ppa_W Is Nothing Then _NumPgr_ppa_W = TearOff.NumPgr_ppa
+                Return _NumPgr_ppa_W
+            End Get
+        End Property
+
+        Private _NumRlc_ppa_W As AggregateParameter = Nothing
+        Public ReadOnly Property NumRlc_ppa() As AggregateParameter
+            Get
+                If _NumRlc_ppa_W Is Nothing Then _NumRlc_ppa_W = TearOff.NumRlc_ppa
+                Return _NumRlc_ppa_W
+            End Get
+        End Property
+
+        Private _Num_ppa_W As AggregateParameter = Nothing
+        Public ReadOnly Property Num_ppa() As AggregateParameter
+            Get
+                If _Num_ppa_W Is Nothing Then _Num_ppa_W = TearOff.Num_ppa
+                Return _Num_ppa_W
+            End Get
+        End Property
+
+        Private _Obs_ppa_W As AggregateParameter = Nothing
+        Public ReadOnly Property Obs_ppa() As AggregateParameter
+            Get
+                If _Obs_ppa_W Is Nothing Then _Obs_ppa_W = TearOff.Obs_ppa
+                Return _Obs_ppa_W
+            End Get
+        End Property
+
+        Private _UsrCad_ppa_W As AggregateParameter = Nothing
+        Public ReadOnly Property UsrCad_ppa() As AggregateParameter
+            Get
+                If _UsrCad_ppa_W Is Nothing Then _UsrCad_ppa_W = TearOff.UsrCad_ppa
+                Return _UsrCad_ppa_W
+            End Get
+        End Property
+
+        Private _DataCad_ppa_W As AggregateParameter = Nothing
+        Public ReadOnly Property DataCad_ppa() As AggregateParameter
+            Get
+                If _DataCad_ppa_W Is Nothing Then _DataCad_ppa_W = TearOff.DataCad_ppa
+                Return _DataCad_ppa_W
+            End Get
+        End Property
+
+        Private _DataAcomp_ppa_W As AggregateParameter = Nothing
+        Public ReadOnly Property DataAcomp_ppa() As AggregateParameter
+            Get
+                If _DataAcomp_ppa_W Is Nothing Then _DataAcomp_ppa_W = TearOff.DataAcomp_ppa
+                Return _DataAcomp_ppa_W
+            End Get
+        End Property
+
+        Public Sub AggregateClauseReset()
+            _NumProsp_ppa_W = Nothing
+            _NumGrlc_ppa_W = Nothing
+            _NumPgr_ppa_W = Nothing
+            _NumRlc_ppa_W = Nothing
+            _Num_ppa_W = Nothing
+            _Obs_ppa_W = Nothing
+            _UsrCad_ppa_W = Nothing
+            _DataCad_ppa_W = Nothing
+            _DataAcomp_ppa_W = Nothing
+            Me._entity.Query.FlushAggregateParameters()
+        End Sub
+
+        Private _entity As BusinessEntity
+
+        <ComVisible(False)> _
+        Public Class TearOffAggregateParameter
+
+            Public Sub New(ByVal clause As AggregateClause)
+                Me._clause = clause
+            End Sub
+
+            Public ReadOnly Property NumProsp_ppa() As AggregateParameter
+                Get
+                    Dim aggParam As AggregateParameter = New AggregateParameter(ColumnNames.NumProsp_ppa, Parameters.NumProsp_ppa)
+                    Me._clause._entity.Query.AddAggregateParameter(aggParam)
+                    Return aggParam
+                End Get
+            End Property
+
+            Public ReadOnly Property NumGrlc_ppa() As AggregateParameter
+                Get
+                    Dim aggParam As AggregateParameter = New AggregateParameter(ColumnNames.NumGrlc_ppa, Parameters.NumGrlc_ppa)
+                    Me._clause._entity.Query.AddAggregateParameter(aggParam)
+                    Return aggParam
+                End Get
+            End Property
+
+            Public ReadOnly Property NumPgr_ppa() As AggregateParameter
+                Get
+                    Dim aggParam As AggregateParameter = New AggregateParameter(ColumnNames.NumPgr_ppa, Parameters.NumPgr_ppa)
+                    Me._clause._entity.Query.AddAggregateParameter(aggParam)
+                    Return aggParam
+                End Get
+            End Property
+
+            Public ReadOnly Property NumRlc_ppa() As AggregateParameter
+                Get
+                    Dim aggParam As AggregateParameter = New AggregateParameter(ColumnNames.NumRlc_ppa, Parameters.NumRlc_ppa)
+                    Me._clause._entity.Query.AddAggregateParameter(aggParam)
+                    Return aggParam
+                End Get
+            End Property
+
+            Public ReadOnly Property Num_ppa() As AggregateParameter
+                Get
+                    Dim aggParam As AggregateParameter = New AggregateParameter(ColumnNames.Num_ppa, Parameters.Num_ppa)
+                    Me._clause._entity.Query.AddAggregateParameter(aggParam)
+                    Return aggParam
+                End Get
+            End Property
+
+            Public ReadOnly Property Obs_ppa() As AggregateParameter
+                Get
+                    Dim aggParam As AggregateParameter = New AggregateParameter(ColumnNames.Obs_ppa, Parameters.Obs_ppa)
+                    Me._clause._entity.Query.AddAggregateParameter(aggParam)
+                    Return aggParam
+                End Get
+            End Property
+
+            Public ReadOnly Property UsrCad_ppa() As AggregateParameter
+                Get
+                    Dim aggParam As AggregateParameter = New AggregateParameter(ColumnNames.UsrCad_ppa, Parameters.UsrCad_ppa)
+                    Me._clause._entity.Query.AddAggregateParameter(aggParam)
+                    Return aggParam
+                End Get
+            End Property
+
+            Public ReadOnly Property DataCad_ppa() As AggregateParameter
+                Get
+                    Dim aggParam As AggregateParameter = New AggregateParameter(ColumnNames.DataCad_ppa, Parameters.DataCad_ppa)
+                    Me._clause._entity.Query.AddAggregateParameter(aggParam)
+                    Return aggParam
+                End Get
+            End Property
+
+            Public ReadOnly Property DataAcomp_ppa() As AggregateParameter
+                Get
+                    Dim aggParam As AggregateParameter = New AggregateParameter(ColumnNames.DataAcomp_ppa, Parameters.DataAcomp_ppa)
+                    Me._clause._entity.Query.AddAggregateParameter(aggParam)
+                    Return aggParam
+                End Get
+            End Property
+
+            Private _clause As AggregateClause
+        End Class
+    End Class
+
+    <ComVisible(False)> _
+    Public Class JoinClause
+
+        Public Sub New(ByVal JParameter As JoinParameter)
+            _joinparameter = JParameter
+        End Sub
+
+        Private _tearOff As JoinClause.TearOffJoinParameter = Nothing
+        Public ReadOnly Property TearOff As JoinClause.TearOffJoinParameter
+            Get
+                If _tearOff Is Nothing Then _tearOff = New JoinClause.TearOffJoinParameter(_joinparameter)
+                Return _tearOff
+            End Get
+        End Property
+
+        Public Sub AddResultColumn(ByVal ColumnName As String)
+            _joinparameter.AddResultColumnFromJoinedTable(ColumnName)
+        End Sub
+
+        Public Sub ClearResultColumn()
+            _joinparameter.ClearResultColumnFromJoinedTable()
+        End Sub
+
+        Public Function AddJoinCondition(FromJoinClause As JoinClause, ColumnParameter As UAUADODB.Parameter, Optional Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition
+            Dim jc As JoinCondition
+            Dim join As String
+            If FromJoinClause Is Nothing Then
+                join = ColumnParameter.Name.Replace("@", "")
+            Else
+                join = "[" + FromJoinClause._joinparameter.JoinedAlias + "].[" + ColumnParameter.Name.Replace("@", "") + "]"
+            End If
+            If _joinparameter.JoinConditions.ContainsKey(join) Then
+                jc = _joinparameter.JoinConditions(join)
+            Else
+                jc = New JoinCondition(join, ColumnParameter, "", Operand, False, Nothing, Nothing)
+                _joinparameter.AddJoinCondition(jc)
+            End If
+            Return jc
+        End Function
+
+        Private _NumProsp_ppa_J As JoinCondition = Nothing
+        Public ReadOnly Property NumProsp_ppa As JoinCondition
+            Get
+                If _NumProsp_ppa_J Is Nothing Then _NumProsp_ppa_J = TearOff.NumProsp_ppa
+                Return _NumProsp_ppa_J
+            End Get
+        End Property
+
+        Private _NumGrlc_ppa_J As JoinCondition = Nothing
+        Public ReadOnly Property NumGrlc_ppa As JoinCondition
+            Get
+                If _NumGrlc_ppa_J Is Nothing Then _NumGrlc_ppa_J = TearOff.NumGrlc_ppa
+                Return _NumGrlc_ppa_J
+            End Get
+        End Property
+
+        Private _NumPgr_ppa_J As JoinCondition = Nothing
+        Public ReadOnly Property NumPgr_ppa As JoinCondition
+            Get
+                If _NumPgr_ppa_J Is Nothing Then _NumPgr_ppa_J = TearOff.NumPgr_ppa
+                Return _NumPgr_ppa_J
+            End Get
+        End Property
+
+        Private _NumRlc_ppa_J As JoinCondition = Nothing
+        Public ReadOnly Property NumRlc_ppa As JoinCondition
+            Get
+                If _NumRlc_ppa_J Is Nothing Then _NumRlc_ppa_J = TearOff.NumRlc_ppa
+                Return _NumRlc_ppa_J
+            End Get
+        End Property
+
+        Private _Num_ppa_J As JoinCondition = Nothing
+        Public ReadOnly Property Num_ppa As JoinCondition
+            Get
+                If _Num_ppa_J Is Nothing Then _Num_ppa_J = TearOff.Num_ppa
+                Return _Num_ppa_J
+            End Get
+        End Property
+
+        Private _Obs_ppa_J As JoinCondition = Nothing
+        Public ReadOnly Property Obs_ppa As JoinCondition
+            Get
+                If _Obs_ppa_J Is Nothing Then _Obs_ppa_J = TearOff.Obs_ppa
+                Return _Obs_ppa_J
+            End Get
+        End Property
+
+        Private _UsrCad_ppa_J As JoinCondition = Nothing
+        Public ReadOnly Property UsrCad_ppa As JoinCondition
+            Get
+                If _UsrCad_ppa_J Is Nothing Then _UsrCad_ppa_J = TearOff.UsrCad_ppa
+                Return _UsrCad_ppa_J
+            End Get
+        End Property
+
+        Private _DataCad_ppa_J As JoinCondition = Nothing
+        Public ReadOnly Property DataCad_ppa As JoinCondition
+            Get
+                If _DataCad_ppa_J Is Nothing Then _DataCad_ppa_J = TearOff.DataCad_ppa
+                Return _DataCad_ppa_J
+            End Get
+        End Property
+
+        Private _DataAcomp_ppa_J As JoinCondition = Nothing
+        Public ReadOnly Property DataAcomp_ppa As JoinCondition
+            Get
+                If _DataAcomp_ppa_J Is Nothing Then _DataAcomp_ppa_J = TearOff.DataAcomp_ppa
+                Return _DataAcomp_ppa_J
+            End Get
+        End Property
+
+        Private _joinparameter As JoinParameter
+
+        <ComVisible(False)> _
+        Public Class TearOffJoinParameter
+
+            Public Sub New(ByVal clause As JoinParameter)
+                Me._clause = clause
+            End Sub
+
+            Public ReadOnly Property NumProsp_ppa() As JoinCondition
+                Get
+                    If _clause.JoinConditions.ContainsKey(ColumnNames.NumProsp_ppa) Then Return _clause.JoinConditions(ColumnNames.NumProsp_ppa)
+                    Dim jc As JoinCondition = New JoinCondition(ColumnNames.NumProsp_ppa, Parameters.NumProsp_ppa, "", WhereParameter.Operand.Equal, False, Nothing, "ProspectAcomp")
+                    _clause.AddJoinCondition(jc)
+                    Return jc
+                End Get
+            End Property
+
+            Public ReadOnly Property NumGrlc_ppa() As JoinCondition
+                Get
+                    If _clause.JoinConditions.ContainsKey(ColumnNames.NumGrlc_ppa) Then Return _clause.JoinConditions(ColumnNames.NumGrlc_ppa)
+                    Dim jc As JoinCondition = New JoinCondition(ColumnNames.NumGrlc_ppa, Parameters.NumGrlc_ppa, "", WhereParameter.Operand.Equal, False, Nothing, "ProspectAcomp")
+                    _clause.AddJoinCondition(jc)
+                    Return jc
+                End Get
+            End Property
+
+            Public ReadOnly Property NumPgr_ppa() As JoinCondition
+                Get
+                    If _clause.JoinConditions.ContainsKey(ColumnNames.NumPgr_ppa) Then Return _clause.JoinConditions(ColumnNames.NumPgr_ppa)
+                    Dim jc As JoinCondition = New JoinCondition(ColumnNames.NumPgr_ppa, Parameters.NumPgr_ppa, "", WhereParameter.Operand.Equal, False, Nothing, "ProspectAcomp")
+                    _clause.AddJoinCondition(jc)
+                    Return jc
+                End Get
+            End Property
+
+            Public ReadOnly Property NumRlc_ppa() As JoinCondition
+                Get
+                    If _clause.JoinConditions.ContainsKey(ColumnNames.NumRlc_ppa) Then Return _clause.JoinConditions(ColumnNames.NumRlc_ppa)
+                    Dim jc As JoinCondition = New JoinCondition(ColumnNames.NumRlc_ppa, Parameters.NumRlc_ppa, "", WhereParameter.Operand.Equal, False, Nothing, "ProspectAcomp")
+                    _clause.AddJoinCondition(jc)
+                    Return jc
+                End Get
+            End Property
+
+            Public ReadOnly Property Num_ppa() As JoinCondition
+                Get
+                    If _clause.JoinConditions.ContainsKey(ColumnNames.Num_ppa) Then Return _clause.JoinConditions(ColumnNames.Num_ppa)
+                    Dim jc As JoinCondition = New JoinCondition(ColumnNames.Num_ppa, Parameters.Num_ppa, "", WhereParameter.Operand.Equal, False, Nothing, "ProspectAcomp")
+                    _clause.AddJoinCondition(jc)
+                    Return jc
+                End Get
+            End Property
+
+            Public ReadOnly Property Obs_ppa() As JoinCondition
+                Get
+                    If _clause.JoinConditions.ContainsKey(ColumnNames.Obs_ppa) Then Return _clause.JoinConditions(ColumnNames.Obs_ppa)
+                    Dim jc As JoinCondition = New JoinCondition(ColumnNames.Obs_ppa, Parameters.Obs_ppa, "", WhereParameter.Operand.Equal, False, Nothing, "ProspectAcomp")
+                    _clause.AddJoinCondition(jc)
+                    Return jc
+                End Get
+            End Property
+
+            Public ReadOnly Property UsrCad_ppa() As JoinCondition
+                Get
+                    If _clause.JoinConditions.ContainsKey(ColumnNames.UsrCad_ppa) Then Return _clause.JoinConditions(ColumnNames.UsrCad_ppa)
+                    Dim jc As JoinCondition = New JoinCondition(ColumnNames.UsrCad_ppa, Parameters.UsrCad_ppa, "", WhereParameter.Operand.Equal, False, Nothing, "ProspectAcomp")
+                    _clause.AddJoinCondition(jc)
+                    Return jc
+                End Get
+            End Property
+
+            Public ReadOnly Property DataCad_ppa() As JoinCondition
+                Get
+                    If _clause.JoinConditions.ContainsKey(ColumnNames.DataCad_ppa) Then Return _clause.JoinConditions(ColumnNames.DataCad_ppa)
+                    Dim jc As JoinCondition = New JoinCondition(ColumnNames.DataCad_ppa, Parameters.DataCad_ppa, "", WhereParameter.Operand.Equal, False, Nothing, "ProspectAcomp")
+                    _clause.AddJoinCondition(jc)
+                    Return jc
+                End Get
+            End Property
+
+            Public ReadOnly Property DataAcomp_ppa() As JoinCondition
+                Get
+                    If _clause.JoinConditions.ContainsKey(ColumnNames.DataAcomp_ppa) Then Return _clause.JoinConditions(ColumnNames.DataAcomp_ppa)
+                    Dim jc As JoinCondition = New JoinCondition(ColumnNames.DataAcomp_ppa, Parameters.DataAcomp_ppa, "", WhereParameter.Operand.Equal, False, Nothing, "ProspectAcomp")
+                    _clause.AddJoinCondition(jc)
+                    Return jc
+                End Get
+            End Property
+
+            Private _clause As JoinParameter
+        End Class
+    End Class
+
+    <ComVisible(False)> _
+    Public Class JoinsProxy
+        Inherits Talledex.UAU.DAL.DynamicQuery.ListJoinsParameter
+
+        Default Public ReadOnly Property Joins(ByVal JoinedAlias As String) As _ProspectAcomp.JoinClause
+            Get
+                If MyBase.Contains(JoinedAlias) Then
+                    Return New _ProspectAcomp.JoinClause(MyBase.Item(JoinedAlias))
+                End If
+                Return Nothing
+            End Get
+        End Property
+    End Class
+
     Public Class Parameters
 
         Public Shared ReadOnly Property NumProsp_ppa As UAUADODB.Parameter
@@ -652,7 +1079,10 @@ Public MustInherit Class _ProspectAcomp
     Protected Overrides Function GetDeleteCommand() As UAUADODB.Command
         Dim cmd As UAUADODB.Command = New UAUADODB.Command()
         cmd.CommandType = UAUADODB.CommandTypeEnum.adCmdText
+        cmd.Parameters.Append(Parameters.NumGrlc_ppa)
+        cmd.Parameters.Append(Parameters.NumPgr_ppa)
         cmd.Parameters.Append(Parameters.NumProsp_ppa)
+        cmd.Parameters.Append(Parameters.NumRlc_ppa)
         cmd.Parameters.Append(Parameters.Num_ppa)
         cmd.CommandText = UAUADODBUtil.CriaDeclaracaoParametros(cmd)
         cmd.CommandText += "DELETE FROM [" + Me.QuerySource + "] WHERE " + Me.GetWherePrimaryKey()
@@ -672,7 +1102,7 @@ Public MustInherit Class _ProspectAcomp
     End Sub
 
     Protected Overrides Function GetPrimaryKeyFields() As String()
-        Return New String() {"NumProsp_ppa", "Num_ppa"}
+        Return New String() {"NumGrlc_ppa", "NumPgr_ppa", "NumProsp_ppa", "NumRlc_ppa", "Num_ppa"}
     End Function
 
     Public Overloads Sub AddNew(ByVal objProspectAcompInfo As ProspectAcompInfo)

@@ -663,7 +663,7 @@ Public MustInherit Class _UsrGrpAtualizaBD
             End If
 
             If Not colunasinvalidas = "" Then
-                Throw New Exceptions.ExceptionValoresInvalidos("", colunasinvalidas)
+                Throw New ExceptionValoresInvalidos("", colunasinvalidas)
             End If
         Catch exn As Exception
             Throw

@@ -86,6 +86,7 @@ Partial Public MustInherit Class _VendaHist
 	Private _DataIniContrato_vhist As UAUADODB.Field
 	Private _DataFimContrato_vhist As UAUADODB.Field
 	Private _TipoFianca_vhist As UAUADODB.Field
+#If False Then ' these columns' storage is the auto-implemented properties of _VendaHist.12.vb
 	Private _Txt1Fianca_vhist As UAUADODB.Field
 	Private _Txt2Fianca_vhist As UAUADODB.Field
 	Private _Txt3Fianca_vhist As UAUADODB.Field
@@ -129,6 +130,7 @@ Partial Public MustInherit Class _VendaHist
 	Private _NumCsf_vhist As UAUADODB.Field
 	Private _UtilizarDescUltimaParc_vhist As UAUADODB.Field
 	Private _DataAssinaturaCessao_vhist As UAUADODB.Field
+#End If
           ''' <summary>
           ''' Every property here follows one pattern. The getter returns exactly what the setter
           ''' last received, and the setter stores its argument with no check. Nothing is

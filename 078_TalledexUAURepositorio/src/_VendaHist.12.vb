@@ -13,7 +13,6 @@ Partial Public MustInherit Class _VendaHist
 #Region "Where Clause"
 #Region "WhereClause"
     Partial Private Class MyFields
-#If False Then
         ''' <summary>
         ''' Each property binds one contract-history column to a UAUADODB.Field. As
         ''' auto-properties they hold Nothing until something assigns them.
@@ -61,7 +60,6 @@ Partial Public MustInherit Class _VendaHist
         Public Property NumCsf_vhist() As UAUADODB.Field
         Public Property UtilizarDescUltimaParc_vhist() As UAUADODB.Field
         Public Property DataAssinaturaCessao_vhist() As UAUADODB.Field
-#End If
     End Class
 
     <ComVisible(False)>

@@ -3077,9 +3077,9 @@ Public MustInherit Class _VinculoEstoqueSIMob
             End If
     
             If sRetorno <> "" Then
-                ' Throws only when at least one name was collected. CampoObrigatorio goes with
+                ' Throws only when at least one name was collected. The required-field message goes with
                 ' the list of names.
-                Throw New ExceptionValoresInvalidos(CampoObrigatorio, sRetorno)
+                Throw New ExceptionValoresInvalidos(ConstMsgUAU.MsgArgumentoNulo, sRetorno)
             End If
     
         Catch ex As Exception

@@ -213,5 +213,6 @@ namespace UAUADODB
         public byte NumericScale { get; set; }
         public int Attributes { get; set; }
         public Properties Properties => _properties;
+        public string ColumnName => (Name ?? "").TrimStart('@');
     }
 }

@@ -58,6 +58,8 @@ namespace UAUADODB
         byte NumericScale { get; set; }
         int Attributes { get; set; }
         Properties Properties { get; }
+        // The column the parameter is named for: its name without the leading "@".
+        string ColumnName { get; }
     }
 
     [ComImport, Guid("B7A5C1E0-2D47-4C4E-9A0B-3F6D1E2C4A04")]

@@ -71,4 +71,22 @@ Public Class DynamicQueryTests
         Assert.True(e.Query.Load())
         Assert.Equal(5, Convert.ToInt32(e.GetColumn("Total")))
     End Sub
+
+    <Fact>
+    Public Sub OperandsThatWriteTheirOwnConditionKeepValuesAsParametersAndAnEmptiedGroupLeavesNoTrace()
+        Dim e As New ConfigCadObrigatorio()
+        e.Query.AddWhereParemeter(WhereParameter.Conj.AND_, "Tabela_Obrig", SqlDbType.VarChar, WhereParameter.Operand.LikeStart, "Pes")
+        e.Query.OpenParenthesis()
+        e.Query.AddWhereParemeter(WhereParameter.Conj.OR_, "Extensao_Obrig", SqlDbType.VarChar, WhereParameter.Operand.NoFilter, "pdf")
+        e.Query.CloseParenthesis()
+        e.Query.AddWhereParemeter(WhereParameter.Conj.AND_, "Anexos_Obrig", SqlDbType.TinyInt, WhereParameter.Operand.Contains, "1, 2")
+
+        Assert.Equal("SELECT * FROM [ConfigCadObrigatorio] WHERE [Tabela_Obrig] LIKE @Tabela_Obrig_w0 AND [Anexos_Obrig] IN (@Anexos_Obrig_w1, @Anexos_Obrig_w2)",
+                     e.Query.GenerateSQL())
+        Assert.Equal({"@Tabela_Obrig_w0=Pes%", "@Anexos_Obrig_w1=1", "@Anexos_Obrig_w2=2"},
+                     e.Query.QueryParameters.Select(Function(p) p.Name & "=" & CStr(p.Value)).ToArray())
+        Assert.True(e.Query.Load())
+        Assert.Equal(1, e.RowCount)
+        Assert.Equal("Pessoas", e.Tabela_Obrig)
+    End Sub
 End Class

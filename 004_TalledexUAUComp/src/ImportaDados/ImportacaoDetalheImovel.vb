@@ -113,7 +113,7 @@ Partial Public Class ImportacaoDetalheImovel
     Private Function GerarPlanilhaVazia(diretorio As String, nomeArquivo As String) As String
 
         Dim arquivoExcel As New ArquivoExcel
-        Dim listaDePlanilhas As New List(Of Planilha)
+        Dim listaDePlanilhas As New List(Of Utilitarios.Excel.Planilha)
         Dim stringPadrao As String = String.Empty
         Dim stringConteudo As String = String.Empty
         Dim mensagemErro As String = String.Empty
@@ -173,9 +173,9 @@ Partial Public Class ImportacaoDetalheImovel
     ''' </summary>
     ''' <returns></returns>
     ''' <remarks></remarks>
-    Public Function CriarPlanilhaGeralEDescricao() As Planilha
+    Public Function CriarPlanilhaGeralEDescricao() As Utilitarios.Excel.Planilha
 
-        Dim planilhaGeral As New Planilha
+        Dim planilhaGeral As New Utilitarios.Excel.Planilha
 
         Try
 
@@ -197,9 +197,9 @@ Partial Public Class ImportacaoDetalheImovel
     ''' </summary>
     ''' <returns></returns>
     ''' <remarks></remarks>
-    Public Function CriarPlanilhaProprietarios() As Planilha
+    Public Function CriarPlanilhaProprietarios() As Utilitarios.Excel.Planilha
 
-        Dim planilhaProprietarios As New Planilha
+        Dim planilhaProprietarios As New Utilitarios.Excel.Planilha
 
         Try
 
@@ -222,9 +222,9 @@ Partial Public Class ImportacaoDetalheImovel
     ''' </summary>
     ''' <returns></returns>
     ''' <remarks></remarks>
-    Public Function CriarPlanilhaDepositarios() As Planilha
+    Public Function CriarPlanilhaDepositarios() As Utilitarios.Excel.Planilha
 
-        Dim planilhaDepositarios As New Planilha
+        Dim planilhaDepositarios As New Utilitarios.Excel.Planilha
 
         Try
 
@@ -247,9 +247,9 @@ Partial Public Class ImportacaoDetalheImovel
     ''' </summary>
     ''' <returns></returns>
     ''' <remarks></remarks>
-    Public Function CriarPlanilhaContas() As Planilha
+    Public Function CriarPlanilhaContas() As Utilitarios.Excel.Planilha
 
-        Dim planilhaContas As New Planilha
+        Dim planilhaContas As New Utilitarios.Excel.Planilha
 
         Try
             planilhaContas.Nome = PLAN_CONTAS

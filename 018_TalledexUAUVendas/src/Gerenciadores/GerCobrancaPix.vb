@@ -85,7 +85,7 @@ Public Class GerCobrancaPix
                 ' that object, and it is what the method returns on success.
                 If Not resultado.Sucesso Then Return resultado
 
-                If dadosPedidoCobrancaPix.OrigemCobranca = EnumeradoresVenda.OrigemRecebimento.Vendas Then
+                If dadosPedidoCobrancaPix.OrigemCobranca = EnumeradoresVenda.OrigemRecebimento.Venda Then
                     rsVenda = gerVenda.ConsultarVenda(empresa:=CShort(parcela.Empresa), obra:=parcela.Obra, numVenda:=parcela.NumeroVenda)
 
                     ' Both conditions are evaluated with And. Only type 3 sales not marked "E" are
@@ -306,7 +306,7 @@ Public Class GerCobrancaPix
         If dtoPedidoCobrancaPix.PadraoCobranca > 0 Then
 
             For Each parcela In dtoPedidoCobrancaPix.Parcelas
-                If dtoPedidoCobrancaPix.OrigemCobranca = EnumeradoresVenda.OrigemRecebimento.Vendas Then
+                If dtoPedidoCobrancaPix.OrigemCobranca = EnumeradoresVenda.OrigemRecebimento.Venda Then
                     Dim repVinculos = ValidarVinculoParcelaGrupoCobrancaObra(empresa:=CInt(parcela.Empresa), obra:=parcela.Obra,
                                                            venda:=parcela.NumeroVenda, parcela:=parcela.NumeroParcela,
                                                            parcelaGeral:=parcela.NumeroParcelaGeral, tipoParcela:=parcela.TipoParcela)
@@ -342,7 +342,7 @@ Public Class GerCobrancaPix
 
 
                 For Each parcela In dtoPedidoCobrancaPix.Parcelas
-                    If dtoPedidoCobrancaPix.OrigemCobranca = EnumeradoresVenda.OrigemRecebimento.Vendas Then
+                    If dtoPedidoCobrancaPix.OrigemCobranca = EnumeradoresVenda.OrigemRecebimento.Venda Then
                         Dim repVinculos = ValidarVinculoParcelaGrupoCobrancaObra(empresa:=CInt(parcela.Empresa), obra:=parcela.Obra,
                                                                venda:=parcela.NumeroVenda, parcela:=parcela.NumeroParcela,
                                                                parcelaGeral:=parcela.NumeroParcelaGeral, tipoParcela:=parcela.TipoParcela)
@@ -360,7 +360,7 @@ Public Class GerCobrancaPix
                 ' Without a request setting or the standalone option, only sales installments get
                 ' a value. Proposal installments keep whatever PadraoCobranca they already had.
                 For Each parcela In dtoPedidoCobrancaPix.Parcelas
-                    If dtoPedidoCobrancaPix.OrigemCobranca = EnumeradoresVenda.OrigemRecebimento.Vendas Then
+                    If dtoPedidoCobrancaPix.OrigemCobranca = EnumeradoresVenda.OrigemRecebimento.Venda Then
 
                         Dim numPadraoCobrancaPadrao As Integer = 0
 

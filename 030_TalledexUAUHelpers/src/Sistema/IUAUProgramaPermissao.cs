@@ -36,6 +36,11 @@ namespace Talledex.UAU.Helpers.Sistema
         ExcluirParcelaCusta = Exclusao,
         PermiteAutorizar = Autorizacao_Aprovacao,
         AcessarMenuAprovarManutencaoContrato = Autorizacao_Aprovacao,
+        ConsultarChavePix = Consulta,
+        VisualizarTipoCobranca = Consulta,
+        AdicionarChavePix = Inclusao,
+        AlterarChavePix = Alteracao,
+        ExcluirChavePix = Exclusao,
         VisualizarSenhaIntegracao = 128
     }
 

@@ -322,7 +322,7 @@ Namespace ProcessoPagamento
                                      End If
 
                                      If obj.GravaProcessoDVQ(parcela.numero_processo, parcela.numero_parcela,
-                                                             request.login_usuario, parcela.codigo_empresa, parcela.codigo_obra,
+                                                             request.usuario, parcela.codigo_empresa, parcela.codigo_obra,
                                                              meuu_tag, "") Then
 
                                          total += 1

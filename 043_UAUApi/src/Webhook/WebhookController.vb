@@ -201,7 +201,7 @@ Public Class WebhookController
             _eventosInfo.Chave_ev = "API"
             _eventosInfo.Objeto_ev = "Webhook"
             _eventosInfo.Evento_ev = "Recebimento PIX"
-            _eventosInfo.Descricao_ev = $"Recebimento cobrança pix. Retorno webhook. Txid = {request.txid}"
+            _eventosInfo.Descricao_ev = $"Recebimento cobrança pix. Retorno webhook. Txid = {request.txtId}"
             _eventosInfo.Origem_ev = "API"
             _eventosInfo.Data_ev = DateAndTime.Now.Date
             _eventosInfo.Hora_ev = CDate(Date.Now.ToString("HH:mm:ss"))

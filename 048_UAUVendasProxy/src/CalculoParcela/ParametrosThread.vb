@@ -11,7 +11,7 @@ Public Class ParametrosThread
     ''' Every property stores and returns the value exactly as given, with no validation.
     ''' Reference-type members give the thread the same object the caller set.
     ''' </summary>
-    Private _ParametrosCalculo As CalculoParcelas.clsGlobaisParcelas
+    Private _ParametrosCalculo As Talledex.UAU.CalculoParcelas.clsGlobaisParcelas
     ''' <summary>
     ''' Kept as plain text and passed on unchanged.
     ''' </summary>
@@ -51,11 +51,11 @@ Public Class ParametrosThread
         MyBase.New()
     End Sub
 
-    Public Property ParametrosCalculo() As CalculoParcelas.clsGlobaisParcelas
+    Public Property ParametrosCalculo() As Talledex.UAU.CalculoParcelas.clsGlobaisParcelas
         Get
             Return _ParametrosCalculo
         End Get
-        Set(ByVal value As CalculoParcelas.clsGlobaisParcelas)
+        Set(ByVal value As Talledex.UAU.CalculoParcelas.clsGlobaisParcelas)
             _ParametrosCalculo = value
         End Set
     End Property

@@ -775,14 +775,14 @@ Namespace IntegracaoMobileAPI.FVS
         ''' Offers every active questionnaire already registered for either service form, each
         ''' number once.
         ''' </summary>
-        Private Function RetornaQuestionariosDisponiveis() As List(Of Questionario)
+        Private Function RetornaQuestionariosDisponiveis() As List(Of DTOs.Questionario)
             Dim rsTemp As New ItensCotServ_temp()
             Dim strSQL As String = String.Format("SELECT DISTINCT NumForm_ftpR AS NumForm , Descr_Form as DescForm
                             FROM FormTipoPesqReg as ftpr
                             INNER JOIN formulario as f on f.Num_Form = ftpr.NumForm_ftpR
                             WHERE CodFrm_ftpR IN ('frmCadConServico','frmCadServ') AND f.AtInat_form = 0")
 
-            Return rsTemp.ToList(Of Questionario)(strSQL)
+            Return rsTemp.ToList(Of DTOs.Questionario)(strSQL)
         End Function
 
         ''' <summary>
@@ -791,7 +791,7 @@ Namespace IntegracaoMobileAPI.FVS
         ''' QuestionarioSelecionado is given, the list narrows to that one; the caller uses this to
         ''' check whether it is already linked.
         ''' </summary>
-        Private Function RetornaQuestionariosVinculados(codServ As String, Optional QuestionarioSelecionado As String = "") As List(Of Questionario)
+        Private Function RetornaQuestionariosVinculados(codServ As String, Optional QuestionarioSelecionado As String = "") As List(Of DTOs.Questionario)
             Dim rsTemp As New ItensCotServ_temp()
 
             Dim strSQL As String = String.Format("SELECT Num_Form		AS NumForm,
@@ -809,7 +809,7 @@ Namespace IntegracaoMobileAPI.FVS
                     ORDER BY
                             Num_Form", EscaparTextoSql(codServ), IIf(QuestionarioSelecionado <> "", String.Format("AND Num_Form = '{0}'", EscaparTextoSql(QuestionarioSelecionado)), ""))
 
-            Return rsTemp.ToList(Of Questionario)(strSQL)
+            Return rsTemp.ToList(Of DTOs.Questionario)(strSQL)
         End Function
 
         ''' <summary>

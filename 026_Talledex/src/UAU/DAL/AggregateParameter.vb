@@ -16,6 +16,10 @@ Namespace UAU.DAL
             Sum = 5
             StdDev = 6
             Var = 7
+            ' Other names callers give: the highest value is the last one.
+            Maximum = 3
+            Último = 3
+            MINIMO = 4
         End Enum
 
         Private _column As String

@@ -18,6 +18,9 @@ Namespace UAU.DAL
         Public Const UauBDPath As String = "UauBDPath"
         Public Const connStringUtilizar As String = "ConnStringUtilizar"
 
+        ''' <summary>What ExceptionValoresInvalidos adds when required columns were left without a value.</summary>
+        Protected Const ERROR_OBRIGATORIO As String = "Campos obrigatórios não informados."
+
         Private _querySource As String = String.Empty
         Private _view As UAUrecordset
         Private _query As DynamicQuery
@@ -711,22 +714,33 @@ Namespace UAU.DAL
             Return SetBooleanAsString(value)
         End Function
 
-        ' The accessors again, given the column's name instead of its field.
+        ''' <summary>
+        ''' Writes value to field when it differs from what the field holds; True when it was
+        ''' written (the table classes then raise their change notification).
+        ''' </summary>
+        Private Shared Function SetChanged(ByVal field As UAUADODB.Field, ByVal value As Object) As Boolean
+            If Object.Equals(Read(field), value) Then Return False
+            Write(field, value)
+            Return True
+        End Function
+
+        ' The accessors again, given the column's name instead of its field; the setters of
+        ' text, whole numbers, dates and flags tell whether the value changed.
         Protected Function GetString(ByVal columnName As String) As String
             Return GetString(DefaultView.Fields(columnName))
         End Function
-        Protected Sub SetString(ByVal columnName As String, ByVal value As String)
-            SetString(DefaultView.Fields(columnName), value)
-        End Sub
+        Protected Function SetString(ByVal columnName As String, ByVal value As String) As Boolean
+            Return SetChanged(DefaultView.Fields(columnName), value)
+        End Function
         Protected Function GetStringAsString(ByVal columnName As String) As String
             Return GetStringAsString(DefaultView.Fields(columnName))
         End Function
         Protected Function GetInteger(ByVal columnName As String) As Integer
             Return GetInteger(DefaultView.Fields(columnName))
         End Function
-        Protected Sub SetInteger(ByVal columnName As String, ByVal value As Integer)
-            SetInteger(DefaultView.Fields(columnName), value)
-        End Sub
+        Protected Function SetInteger(ByVal columnName As String, ByVal value As Integer) As Boolean
+            Return SetChanged(DefaultView.Fields(columnName), value)
+        End Function
         Protected Function GetIntegerAsString(ByVal columnName As String) As String
             Return GetIntegerAsString(DefaultView.Fields(columnName))
         End Function
@@ -751,9 +765,9 @@ Namespace UAU.DAL
         Protected Function GetByte(ByVal columnName As String) As Byte
             Return GetByte(DefaultView.Fields(columnName))
         End Function
-        Protected Sub SetByte(ByVal columnName As String, ByVal value As Byte)
-            SetByte(DefaultView.Fields(columnName), value)
-        End Sub
+        Protected Function SetByte(ByVal columnName As String, ByVal value As Byte) As Boolean
+            Return SetChanged(DefaultView.Fields(columnName), value)
+        End Function
         Protected Function GetByteAsString(ByVal columnName As String) As String
             Return GetByteAsString(DefaultView.Fields(columnName))
         End Function
@@ -778,20 +792,68 @@ Namespace UAU.DAL
         Protected Function GetDateTime(ByVal columnName As String) As DateTime
             Return GetDateTime(DefaultView.Fields(columnName))
         End Function
-        Protected Sub SetDateTime(ByVal columnName As String, ByVal value As DateTime)
-            SetDateTime(DefaultView.Fields(columnName), value)
-        End Sub
+        Protected Function SetDateTime(ByVal columnName As String, ByVal value As DateTime) As Boolean
+            Return SetChanged(DefaultView.Fields(columnName), value)
+        End Function
         Protected Function GetDateTimeAsString(ByVal columnName As String) As String
             Return GetDateTimeAsString(DefaultView.Fields(columnName))
         End Function
         Protected Function GetBoolean(ByVal columnName As String) As Boolean
             Return GetBoolean(DefaultView.Fields(columnName))
         End Function
-        Protected Sub SetBoolean(ByVal columnName As String, ByVal value As Boolean)
-            SetBoolean(DefaultView.Fields(columnName), value)
-        End Sub
+        Protected Function SetBoolean(ByVal columnName As String, ByVal value As Boolean) As Boolean
+            Return SetChanged(DefaultView.Fields(columnName), value)
+        End Function
         Protected Function GetBooleanAsString(ByVal columnName As String) As String
             Return GetBooleanAsString(DefaultView.Fields(columnName))
+        End Function
+
+        ' The accessors again, given the field slot the table class keeps and the column's name:
+        ' GetField fills the slot with the current row's field before it is read or written.
+        Protected Function GetString(ByRef field As UAUADODB.Field, ByVal columnName As String) As String
+            Return GetString(GetField(field, columnName))
+        End Function
+        Protected Sub SetString(ByRef field As UAUADODB.Field, ByVal columnName As String, ByVal value As String)
+            SetString(GetField(field, columnName), value)
+        End Sub
+        Protected Function GetStringAsString(ByRef field As UAUADODB.Field, ByVal columnName As String) As String
+            Return GetStringAsString(GetField(field, columnName))
+        End Function
+        Protected Function GetInteger(ByRef field As UAUADODB.Field, ByVal columnName As String) As Integer
+            Return GetInteger(GetField(field, columnName))
+        End Function
+        Protected Sub SetInteger(ByRef field As UAUADODB.Field, ByVal columnName As String, ByVal value As Integer)
+            SetInteger(GetField(field, columnName), value)
+        End Sub
+        Protected Function GetIntegerAsString(ByRef field As UAUADODB.Field, ByVal columnName As String) As String
+            Return GetIntegerAsString(GetField(field, columnName))
+        End Function
+        Protected Function GetShort(ByRef field As UAUADODB.Field, ByVal columnName As String) As Short
+            Return GetShort(GetField(field, columnName))
+        End Function
+        Protected Sub SetShort(ByRef field As UAUADODB.Field, ByVal columnName As String, ByVal value As Short)
+            SetShort(GetField(field, columnName), value)
+        End Sub
+        Protected Function GetShortAsString(ByRef field As UAUADODB.Field, ByVal columnName As String) As String
+            Return GetShortAsString(GetField(field, columnName))
+        End Function
+        Protected Function GetDouble(ByRef field As UAUADODB.Field, ByVal columnName As String) As Double
+            Return GetDouble(GetField(field, columnName))
+        End Function
+        Protected Sub SetDouble(ByRef field As UAUADODB.Field, ByVal columnName As String, ByVal value As Double)
+            SetDouble(GetField(field, columnName), value)
+        End Sub
+        Protected Function GetDoubleAsString(ByRef field As UAUADODB.Field, ByVal columnName As String) As String
+            Return GetDoubleAsString(GetField(field, columnName))
+        End Function
+        Protected Function GetDateTime(ByRef field As UAUADODB.Field, ByVal columnName As String) As DateTime
+            Return GetDateTime(GetField(field, columnName))
+        End Function
+        Protected Sub SetDateTime(ByRef field As UAUADODB.Field, ByVal columnName As String, ByVal value As DateTime)
+            SetDateTime(GetField(field, columnName), value)
+        End Sub
+        Protected Function GetDateTimeAsString(ByRef field As UAUADODB.Field, ByVal columnName As String) As String
+            Return GetDateTimeAsString(GetField(field, columnName))
         End Function
 
 #End Region

@@ -54,6 +54,10 @@ Namespace UAU.DAL
             Public Function Join(ByVal JoinedAlias As String) As JoinParameter
                 Return Me.Item(JoinedAlias)
             End Function
+
+            Public Function Where(ByVal JoinedAlias As String) As JoinParameter
+                Return Me.Item(JoinedAlias)
+            End Function
         End Class
 
         Private Const OpenMark As String = "("
@@ -224,6 +228,17 @@ Namespace UAU.DAL
         End Function
 
         ''' <summary>
+        ''' Loads the rows whose column, the one param is named for, equals value (with the
+        ''' filters gathered before).
+        ''' </summary>
+        Public Overridable Function Load(ByVal param As UAUADODB.Parameter, ByVal value As Object) As Boolean
+            Dim wItem As New WhereParameter(param.Name.TrimStart("@"c), param)
+            wItem.Value = value
+            AddWhereParemeter(wItem)
+            Return Load()
+        End Function
+
+        ''' <summary>
         ''' Deletes from the table the rows the filters select.
         ''' </summary>
         Public Overridable Function DeleteFromQuery(Optional ByVal conjuction As String = "AND") As Integer
@@ -250,6 +265,10 @@ Namespace UAU.DAL
         ''' <summary>
         ''' The SELECT text; its values are named parameters, listed afterwards in QueryParameters.
         ''' </summary>
+        Public Overridable Function GenerateSQL(ByVal conjuction As WhereParameter.Conj) As String
+            Return GenerateSQL(ConjText(conjuction, "AND"))
+        End Function
+
         Public Overridable Function GenerateSQL(Optional ByVal conjuction As String = "AND") As String
             Dim params As New List(Of UAUADODB.Parameter)
             Dim sql As New StringBuilder("SELECT ")
@@ -324,6 +343,16 @@ Namespace UAU.DAL
             Return True
         End Function
 
+        Private Shared Function IsTextType(ByVal type As UAUADODB.DataTypeEnum) As Boolean
+            Select Case type
+                Case UAUADODB.DataTypeEnum.adChar, UAUADODB.DataTypeEnum.adVarChar, UAUADODB.DataTypeEnum.adLongVarChar,
+                     UAUADODB.DataTypeEnum.adWChar, UAUADODB.DataTypeEnum.adVarWChar, UAUADODB.DataTypeEnum.adLongVarWChar,
+                     UAUADODB.DataTypeEnum.adBSTR
+                    Return True
+            End Select
+            Return False
+        End Function
+
         ''' <summary>[Table]: the name the main table goes by in the statement.</summary>
         Protected Overridable Function TableRef() As String
             Return "[" & _entity.QuerySource & "]"
@@ -376,20 +405,32 @@ Namespace UAU.DAL
             Dim defaultConj As String = If(String.IsNullOrEmpty(conjuction), "AND", conjuction.Trim().ToUpper())
             Dim needConj As Boolean = False
             Dim nextConj As String = Nothing
+            ' For each open parenthesis: where the text stood before it, and the state to go back
+            ' to when nothing was written inside (a group whose conditions were all left out).
+            Dim groups As New Stack(Of Tuple(Of Integer, Integer, Boolean, String))
             For Each item As Object In _whereItems
                 If TypeOf item Is WhereParameter.Conj Then
                     nextConj = ConjText(CType(item, WhereParameter.Conj), defaultConj)
                 ElseIf TypeOf item Is String AndAlso CStr(item) = OpenMark Then
+                    Dim start As Integer = sql.Length
                     If needConj Then sql.Append(" ").Append(If(nextConj, defaultConj)).Append(" ")
                     sql.Append("(")
+                    groups.Push(Tuple.Create(start, sql.Length, needConj, nextConj))
                     needConj = False
                     nextConj = Nothing
                 ElseIf TypeOf item Is String AndAlso CStr(item) = CloseMark Then
-                    sql.Append(")")
-                    needConj = True
+                    Dim group As Tuple(Of Integer, Integer, Boolean, String) = If(groups.Count > 0, groups.Pop(), Nothing)
+                    If group IsNot Nothing AndAlso sql.Length = group.Item2 Then
+                        sql.Length = group.Item1
+                        needConj = group.Item3
+                        nextConj = group.Item4
+                    Else
+                        sql.Append(")")
+                        needConj = True
+                    End If
                 Else
                     Dim wp As WhereParameter = CType(item, WhereParameter)
-                    If Not wp.IsDirty Then Continue For
+                    If Not wp.IsDirty OrElse wp.Operator = WhereParameter.Operand.NoFilter Then Continue For
                     If needConj Then
                         Dim conj As String = If(wp.Conjuction = WhereParameter.Conj.UseDefault, If(nextConj, defaultConj), ConjText(wp.Conjuction, defaultConj))
                         sql.Append(" ").Append(conj).Append(" ")
@@ -429,6 +470,31 @@ Namespace UAU.DAL
                     Next
                     If patterns.Count = 0 Then Return "1 = 0"
                     Return "(" & String.Join(" OR ", patterns) & ")"
+                Case WhereParameter.Operand.LikeStart
+                    If Not wp.UseParameter Then Return column & " LIKE " & CStr(wp.Value) & " + '%'"
+                    Return column & " LIKE " & ValueText(wp, CStr(wp.Value) & "%", params)
+                Case WhereParameter.Operand.Ilike
+                    Return "UPPER(" & column & ") LIKE UPPER(" & ValueText(wp, wp.Value, params) & ")"
+                Case WhereParameter.Operand.Contains
+                    If wp.Param Is Nothing OrElse IsTextType(wp.Param.Type) Then
+                        If Not wp.UseParameter Then Return column & " LIKE '%' + " & CStr(wp.Value) & " + '%'"
+                        Return column & " LIKE " & ValueText(wp, "%" & CStr(wp.Value) & "%", params)
+                    End If
+                    If Not wp.UseParameter Then Return column & " IN (" & CStr(wp.Value) & ")"
+                    Dim names As New List(Of String)
+                    For Each v As Object In ListValues(wp.Value)
+                        names.Add(ValueText(wp, v, params))
+                    Next
+                    If names.Count = 0 Then Return "1 = 0"
+                    Return column & " IN (" & String.Join(", ", names) & ")"
+                Case WhereParameter.Operand.IsNullOrEqual
+                    Return "(" & column & " IS NULL OR " & column & " = " & ValueText(wp, wp.Value, params) & ")"
+                Case WhereParameter.Operand.DifferentOrNull
+                    Return "(" & column & " IS NULL OR " & column & " <> " & ValueText(wp, wp.Value, params) & ")"
+                Case WhereParameter.Operand.Diferente_or_IS_NOT_NULL
+                    Return "(" & column & " <> " & ValueText(wp, wp.Value, params) & " OR " & column & " IS NOT NULL)"
+                Case WhereParameter.Operand.NullOrEmpty
+                    Return "(" & column & " IS NULL OR " & column & " = '')"
             End Select
             If wp.UseParameter AndAlso (wp.Value Is Nothing OrElse TypeOf wp.Value Is DBNull) Then
                 If wp.Operator = WhereParameter.Operand.Equal Then Return column & " IS NULL"
@@ -496,6 +562,7 @@ Namespace UAU.DAL
                 Return CStr(value)
             End If
             Dim baseName As String = If(wp.Param IsNot Nothing AndAlso Not String.IsNullOrEmpty(wp.Param.Name), wp.Param.Name.TrimStart("@"c), "p")
+            If Not IsPlainName(baseName) Then baseName = "p"
             Dim p As New UAUADODB.Parameter
             p.Name = "@" & baseName & "_w" & params.Count.ToString()
             If wp.Param IsNot Nothing Then

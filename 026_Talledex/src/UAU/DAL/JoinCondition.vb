@@ -30,11 +30,14 @@ Public Class JoinCondition
   ''' </param>
   ''' <param name="nomeAlias"> Alias da tabela Joinada
   ''' </param>
+  ''' <param name="tableName"> Tabela da coluna, quando nomeAlias não é dado
+  ''' </param>
     Public Sub New(ByVal column As String, ByVal param As UAUADODB.Parameter, Optional ByVal sJoinColumn As String = Nothing,
                    Optional ByVal [Operator] As Operand = Operand.Equal,
                    Optional ByVal useParameter As Boolean = False,
                    Optional ByVal valorParam As Object = Nothing,
-                   Optional nomeAlias As String = Nothing)
+                   Optional nomeAlias As String = Nothing,
+                   Optional tableName As String = Nothing)
         ' Value is set before JoinColumn on purpose, because the JoinColumn setter clears Value.
         ' With useParameter False and a non-Nothing sJoinColumn, valorParam is discarded.
         MyBase.New(column, param, [Operator])
@@ -46,7 +49,7 @@ Public Class JoinCondition
         Else
             Me.JoinColumn = sJoinColumn
         End If
-        Me.TableAlias = nomeAlias
+        Me.TableAlias = If(nomeAlias, tableName)
 
     End Sub
 #End Region

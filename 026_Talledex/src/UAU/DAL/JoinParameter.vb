@@ -34,6 +34,9 @@ Public Class JoinParameter
         OuterJoin = 7
         ' Other names of these joins that callers use.
         Inner = 1
+        Normal = 1
+        ' A cross join given join columns keeps the rows that match them, as an inner join.
+        Cross = 1
         JoinInner = 1
         INNER_JOIN = 1
         [Join] = 1

@@ -1238,6 +1238,9 @@ Public Module UAUADODBUtil
         ' the path of the main web server's UAUSvr.
         ConnectionString = 1
         parcelas = 1
+        InfoUAU = 1
+        ConnStringVSFiltro = 1
+        UAUAPI = 1
         PrincipalWebServer = 2
     End Enum
 

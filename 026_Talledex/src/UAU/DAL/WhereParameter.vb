@@ -126,6 +126,41 @@ Namespace UAU.DAL
             NOT_IN_ = 13
             ' The value lists patterns between commas (as for IN); the column matches LIKE any of them.
             Any_LIKE = 14
+            DifferentLIKE = 14
+            LikeInclusive = 14
+            ' The condition is left out of the statement: no filter on the column.
+            NoFilter = 15
+            ' The column begins with the value: the % is added to it.
+            LikeStart = 16
+            LikeIni = 16
+            StartsWith = 16
+            ' LIKE that ignores case.
+            Ilike = 17
+            ' A text column holds the value anywhere in it (LIKE %value%); any other column is one
+            ' of the values listed between commas (as for IN).
+            Contains = 18
+            Contem = 18
+            ' "= value", or the column is NULL.
+            IsNullOrEqual = 19
+            ' "<> value", or the column is NULL.
+            DifferentOrNull = 20
+            ' "<> value", or the column is not NULL.
+            Diferente_or_IS_NOT_NULL = 21
+            ' The column is NULL or empty text.
+            NullOrEmpty = 22
+            ' More names of the operators above; with no value, Equal and NotEqual test for NULL.
+            EqualExpression = 1
+            IsTrue = 1
+            Equal_IsNull = 1
+            Equal_Null = 1
+            ThanDiff = 2
+            NotEqual_IsNotNull = 2
+            EqualsGreaterThan = 4
+            Maior_Ou_Igual = 4
+            Menor_Ou_Igual = 6
+            In2 = 12
+            IN_OR_EQUAL = 12
+            CustomIn = 12
         End Enum
 
         Public Enum Conj
@@ -140,6 +175,7 @@ Namespace UAU.DAL
             AndX = 1
             [Or] = 2
             _Or = 2
+            [Nothing] = 3
         End Enum
 
         '' A tabela/alias que foi atrelada ao parêmtro que está sendo setado...

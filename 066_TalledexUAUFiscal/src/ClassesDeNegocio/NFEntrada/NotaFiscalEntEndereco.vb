@@ -128,7 +128,7 @@ Namespace ClassesDeNegocio.NFEntrada
                 resultado.Sucesso = True
 
                 Select Case Tipo_nfee
-                    Case TipoNotaFiscalEndereco.EnderecoRemetente
+                    Case GerNotaFiscalEntrada.TipoEnderecoEntrada.Emitente
                         'CNPJ remetente é válido para espécie NF?
                         If Not validador.CNPJValidoParaEspecieDiferenteDeOutros(especieNF, CNPJ_Nfee, TipoPes_Nfee) Then
                             resultado.AddMensagem("O CNPJ/CPF [" & CNPJ_Nfee & "] do remetente é inválido!")
@@ -180,7 +180,7 @@ Namespace ClassesDeNegocio.NFEntrada
                             resultado.Sucesso = False
                         End If
 
-                    Case TipoNotaFiscalEndereco.EnderecoDestinatario
+                    Case GerNotaFiscalEntrada.TipoEnderecoEntrada.Destinatario
                         If String.IsNullOrEmpty(Me.CNPJ_Nfee) Then
                             resultado.AddMensagem("O CNPJ do destinatário é obrigatório!")
                             resultado.Sucesso = False
@@ -195,7 +195,7 @@ Namespace ClassesDeNegocio.NFEntrada
                             End If
                         End Using
 
-                    Case TipoNotaFiscalEndereco.EnderecoEscrituracao
+                    Case GerNotaFiscalEntrada.TipoEnderecoEntrada.EmpresaEscrituracao
                         ' For any electronic invoice the bookkeeping company's IBGE code is
                         ' checked here, whatever the species or type.
                         If NFEletronica Then

@@ -254,7 +254,7 @@ Public Class NotaFiscalSaida
     End Function
 
     Public Sub Salvar(ByVal NovoRegistro As Boolean)
-        Dim objNotasFiscais As New NotasFiscais
+        Dim objNotasFiscais As New Repositorio.NotasFiscais
         Dim objItensNFS As New ItensNotaFiscalServico
         Dim objItensNF As New ItensNotasFiscaisProduto
         Dim objNotasFiscaisOutrasInfo As New NotasFiscaisOutrasInfo
@@ -357,7 +357,7 @@ Public Class NotaFiscalSaida
     End Sub
 
     Public Sub ExcluirItensNotaFiscalPorEmpresaENumeroNF(CodigoEmpresa As Integer, NumeroNota As Integer)
-        Dim objNotas As New NotasFiscais
+        Dim objNotas As New Repositorio.NotasFiscais
         Dim objStr As New Text.StringBuilder
         Dim objGerNotaFiscal As New GerNotaFiscal
 
@@ -366,7 +366,7 @@ Public Class NotaFiscalSaida
             objGerNotaFiscal.ExcluirVinculoNotaVenda(CodigoEmpresa, NumeroNota)
             objGerNotaFiscal.ExcluirVinculoNotaVendaParcela(CodigoEmpresa, NumeroNota)
 
-            Dim notas As New NotasFiscais
+            Dim notas As New Repositorio.NotasFiscais
 
             objStr = New Text.StringBuilder
 
@@ -386,7 +386,7 @@ Public Class NotaFiscalSaida
     End Sub
 
     Public Sub Excluir(ByVal CodigoEmpresa As Integer, ByVal NumeroNF As Integer)
-        Dim objNotasFiscais As New NotasFiscais
+        Dim objNotasFiscais As New Repositorio.NotasFiscais
         Dim objItensNFS As New ItensNotaFiscalServico
         Dim objItensNF As New ItensNotasFiscaisProduto
         Dim objNotaFiscalEnd As New NotaFiscalEnd
@@ -980,7 +980,7 @@ Public Class NotaFiscalSaida
     End Function
 
     Public Function BuscarDadosNfseSubstituta(ByVal codEmpresa As Integer, ByVal numNf As Integer) As Repositorio.NotasFiscais
-        Dim objNotas As New NotasFiscais
+        Dim objNotas As New Repositorio.NotasFiscais
         Dim strSql As String
         Try
             strSql = String.Format("SELECT EmpresaEscr_nf,
@@ -1014,7 +1014,7 @@ Public Class NotaFiscalSaida
     End Function
 
     Public Function BuscarDadosGeraisNF(ByVal codEmpresa As Integer, ByVal strSerie As String, ByVal numNfAux As String, ByVal bytTipoNF As TiposModelosNotasFiscais, ByVal bytNFEletronica As Byte, ByVal NumNf As Integer, bytAmbienteEmissaoNFSe As Byte) As Repositorio.NotasFiscais
-        Dim objNotas As New NotasFiscais
+        Dim objNotas As New Repositorio.NotasFiscais
         Dim strSql As New Text.StringBuilder
 
         Try
@@ -1238,7 +1238,7 @@ Public Class NotaFiscalSaida
                             resultadoFinal.Sucesso = False
                         End If
                         Dim objNotasFiscais As New GerNotaFiscal
-                        Dim objNF As New NotasFiscais
+                        Dim objNF As New Repositorio.NotasFiscais
                         Dim rstNfee As New Recordset
                         rstNfee = BuscarEmpresaNotaFiscal(xw.EmpresaEscr_nf)
                         If rstNfee.RecordCount > 0 Then

@@ -1060,7 +1060,7 @@ Namespace NFSe.Modelos
 
             '**  Preenchimento das informações da RPS
             '**  Obtendo as informações da RPS para verificação
-            For Each NFS As NotaFiscal In TalledexServicos(0).EnviarLoteRPS.ListaRps
+            For Each NFS As Talledex.NotaFiscal In TalledexServicos(0).EnviarLoteRPS.ListaRps
                 Dim nota As New MensagensNFSe(NFS.Empresa, NFS.CodigoControle, NFS.NumeroRPS)
                 With NFS.Valores
                     If .TotalServicosSpecified = False OrElse .TotalServicos = 0 Then

@@ -273,7 +273,7 @@ Namespace NFSe.Modelos
             ' Each RPS provider takes the lot's municipal registration and overwrites its own
             ' value. This runs even when the lot value is unspecified, in which case a pendency
             ' was already recorded above.
-            For Each oRPS As NotaFiscal In Me.TalledexServicos(0).EnviarLoteRPS.ListaRps
+            For Each oRPS As Talledex.NotaFiscal In Me.TalledexServicos(0).EnviarLoteRPS.ListaRps
                 oRPS.PrestadorServicos.InscrMunic = Me.TalledexServicos(0).EnviarLoteRPS.PessoaLote.InscrMunic
                 oRPS.PrestadorServicos.InscrMunicSpecified = True
             Next
@@ -282,7 +282,7 @@ Namespace NFSe.Modelos
 
             Dim oMensagensRPS As MensagensNFSe
 
-            For Each oRPS As NotaFiscal In Me.TalledexServicos(0).EnviarLoteRPS.ListaRps
+            For Each oRPS As Talledex.NotaFiscal In Me.TalledexServicos(0).EnviarLoteRPS.ListaRps
 
                 ' Pendencies for one RPS are collected separately, tagged with its company,
                 ' control code and RPS number. They are added to the service messages only if

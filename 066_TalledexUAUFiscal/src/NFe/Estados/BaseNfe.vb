@@ -293,7 +293,7 @@ Namespace NFe.Estados
 
                 ' Each note is changed by the state-specific step before it is checked, so
                 ' validation also normalises the batch before it is sent.
-                For Each NFe In Lote
+                For Each NFe As TNFe In Lote
 
                     ' Definir informações particulares de um Estado.
                     DefinirInformacoesParticularesDoEstadoParaNFe(NFe)

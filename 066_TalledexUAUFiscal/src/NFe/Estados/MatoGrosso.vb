@@ -234,7 +234,7 @@ Namespace NFe.Estados
 
                 ' 11 and 14 are the digit counts of CPF and CNPJ. The element name must be chosen
                 ' to match the number passed.
-                If TipoPessoa = ContratoSocial.TipoPessoa.PessoaFisica Then
+                If TipoPessoa = Global.Talledex.UAU.Fiscal.TipoPessoa.Fisica Then
                     CCe.infEvento.CpfCnpjElementName = ItemChoiceType.CPF
                     CCe.infEvento.CpfCnpjSpecified = NFUtilitarios.FormatarValorNFe(CpfCnpjEmpresaEscr, "M", CCe.infEvento.CpfCnpj, Nothing, False, 2, 11, -1, "yyyy-MM-dd")
                 Else

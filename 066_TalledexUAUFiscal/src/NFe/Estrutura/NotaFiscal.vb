@@ -978,7 +978,7 @@ Namespace NFe.Estrutura
                 NFeSchema.infNFe.dest.CpfCnpj = NFeSchema.infNFe.dest.CpfCnpj.ToString.PadLeft(11, "0"c)
             ElseIf NFeSchema.infNFe.dest.CpfCnpj Is Nothing OrElse String.IsNullOrEmpty(NFeSchema.infNFe.dest.CpfCnpj) Then
                 If ParaVerdadeiroFalso(RsConsulta.Fields("Estrangeiro_nf").Value) Then
-                    NFeSchema.infNFe.dest.CpfCnpjElementName = ItemChoiceType.idEstrangeiro
+                    NFeSchema.infNFe.dest.CpfCnpjElementName = Classes.Serializar.ItemChoiceType.idEstrangeiro
                     NFeSchema.infNFe.dest.CpfCnpjSpecified = True
                     NFeSchema.infNFe.dest.CpfCnpj = ""
                 End If

@@ -1926,7 +1926,7 @@ Namespace NFe.Estrutura
                 EventoCCe.infEvento.cOrgaoSpecified = Utilitarios.NFUtilitarios.FormatarValorNFe(OrgaoIBGE, "E"c, EventoCCe.infEvento.cOrgao, GetType(TCOrgaoIBGE), False, 2, -1, -1, "yyyy-MM-dd")
                 EventoCCe.infEvento.nSeqEventoSpecified = Utilitarios.NFUtilitarios.FormatarValorNFe(Sequencia, "T"c, EventoCCe.infEvento.nSeqEvento, Nothing, False, 2, -1, -1, "yyyy-MM-dd")
 
-                If (TipoPessoa = Classes.TipoPessoa.Fisica) Then
+                If (TipoPessoa = Global.Talledex.UAU.Fiscal.TipoPessoa.Fisica) Then
                     EventoCCe.infEvento.CpfCnpjElementName = Serializar.ItemChoiceType.CPF
                     ' The length argument is 11 for a CPF and 14 for a CNPJ, the digit counts of
                     ' those documents.

@@ -1,14 +1,15 @@
 Imports Talledex.UAU.Obras
-Imports Talledex.DRADEVIO.Obras.Classes
+Imports Talledex.UAU.Obras.Classes
 Imports System
 Imports System.Collections.Generic
 Imports System.Linq
 
 
-Namespace Global.Talledex.DRADEVIO.Obras
+Namespace Global.Talledex.UAU.Obras
 Partial Public Class ExportacaoOrcamento
 
 
+#If False Then
     ''' <summary>
     ''' The value is placed as a table name in several FROM clauses of the schedule query
     ''' (Periodo_plm, Qtde_plm). It must name a table readable on the connection that runs the
@@ -20,6 +21,7 @@ Partial Public Class ExportacaoOrcamento
     ''' plus Item_pla). It has the same requirement as the schedule table name.
     ''' </summary>
     Private _tempTabDadosOrcamentoSinc As String
+#End If
 
     ''' <summary>
     ''' Monta a consulta que ir´d trazer as divergencias entre as tabelas [ServAuxExp] e [TabDadosOrcamentoSinc]

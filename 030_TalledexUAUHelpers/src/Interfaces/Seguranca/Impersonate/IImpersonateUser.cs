@@ -8,6 +8,8 @@ namespace Talledex.UAU.Seguranca.Impersonate
     {
         bool ExisteUsuarioCadastrado();
 
+        System.Security.Principal.WindowsIdentity UsuarioLogado { get; }
+
         IImpersonateContainer AmbienteUsuarioExterno();
         IImpersonateContainer AmbienteUsuarioExterno(string nomeUsuario, string senhaUsuario, string nomeDominio);
 

@@ -112,6 +112,27 @@ Public Class Item
     Public Property DescrServicoFiscal As String
     Public Property NumServico As String
     Public Property DescontosAdiantamentos As List(Of DescontoAdiantamento)
+    Public Property Seq As Integer
+    Public Property UAUID As String
+    Public Property Familia As String
+    Public Property DescComplementar As String
+    Public Property CodigoPlanilha As String
+    Public Property Unidade As String
+    Public Property QtdContrato As Double
+    Public Property VlrUnitario As Double
+    Public Property VlrQtdTotal As Double
+    Public Property VlrContrato As Double
+    Public Property PercentualAcumAnterior As Double
+    Public Property QtdAcumAnterior As Double
+    Public Property SaldoExecutar As Double
+    Public Property PercentualExecutar As Double
+    Public Property QtdExecutar As Double
+    Public Property VlrExecutar As Double
+    Public Property PercentualNovoAcumulado As Double
+    Public Property QtdNovoAcumulado As Double
+    Public Property VlrNovoAcumulado As Double
+    Public Property ExecAnterior As Double
+    Public Property VlrDescontoAdSiMed As Boolean
 End Class
 
 Public Class DescontoAdiantamento

@@ -34,7 +34,7 @@ Public Class ServicoMDFeCancelamento
 
             ' The event type must be set before RetornarEventoPreenchido so that the event is
             ' filled as a cancellation.
-            info.TipoEvento_me = TipoEvento.CancelarEvento
+            info.TipoEvento_me = EnMDFeGerais.Cancelamento
 
             Evento.xx = Evento.RetornarEventoPreenchido(info)
 
@@ -162,7 +162,7 @@ Public Class ServicoMDFeCancelamento
 
                 'Preenchendo informações para gerar arquivo de cancelamento
                 InstanciaTransmissao.InfoManifesto.IdRegistro_me = XmlRetorno.infEvento.Id
-                InstanciaTransmissao.InfoManifesto.TipoEvento_me = TipoEvento.CancelarEvento
+                InstanciaTransmissao.InfoManifesto.TipoEvento_me = EnMDFeGerais.Cancelamento
                 ' The event protocol is kept as the receipt so the cancellation file can be
                 ' generated from this record.
                 InstanciaTransmissao.InfoManifesto.ReciboEntregaEvento_me = XmlRetorno.infEvento.nProt

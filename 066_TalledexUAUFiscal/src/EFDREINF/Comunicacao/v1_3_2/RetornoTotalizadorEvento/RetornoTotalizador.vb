@@ -558,6 +558,7 @@ Namespace EFDREINF.Comunicacao.v1_3_2.RetornoTotalizadorEvento
 
     End Class
 
+#If False Then ' repeats ReinfEvtTotalInfoTotalRRecRepAD of retornoTotalizadorEvento.v1_3_2.xsd.vb
     <SerializableAttribute(), DesignerCategoryAttribute("code")> _
     <XmlTypeAttribute(AnonymousType:=True, Namespace:="http://www.reinf.esocial.gov.br/schemas/evtTotal/v1_03_02")> _
     Partial Public Class ReinfEvtTotalInfoTotalRRecRepAD
@@ -613,6 +614,7 @@ Namespace EFDREINF.Comunicacao.v1_3_2.RetornoTotalizadorEvento
         End Property
 
     End Class
+#End If
 
     <SerializableAttribute(), GeneratedCode("System.Xml", "4.7.2558.0"), DesignerCategoryAttribute("code")> _
     <XmlTypeAttribute(AnonymousType:=True, Namespace:="http://www.reinf.esocial.gov.br/schemas/evtTotal/v1_03_02")> _
