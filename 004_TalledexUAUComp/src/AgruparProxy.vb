@@ -13,11 +13,7 @@ Public Class AgruparProxy
         _gerVenda = New GerVenda()
     End Sub
 
-    ''' <summary>
-    ''' This method has no Implements clause, so callers that hold only IAgruparProxy cannot
-    ''' reach it.
-    ''' </summary>
-    Public Function ConsultarConfiguracao(configuracao As String) As String
+    Public Function ConsultarConfiguracao(configuracao As String) As String Implements IAgruparProxy.ConsultarConfiguracao
         Return _gerConfiguracoesUAU.ConsultarConfigGerais("ConfGeral", configuracao, -1)
     End Function
 

@@ -183,7 +183,7 @@ Public Class ConversaoDatas
     ''' </summary>
     ''' <param name="strCampo">Nome campo da tabela contendo o campo da data</param>
     ''' <returns>SQL parcial para retornar primeiro dia do mês</returns>
-    Public Shared Function RetornaSQLparaPrimeiroDiaMes(ByVal strCampo As String, ByVal blnHora As Boolean) As String
+    Public Shared Function RetornaSQLparaPrimeiroDiaMes(ByVal strCampo As String, Optional ByVal blnHora As Boolean = False) As String
         Try
             If blnHora = True Then
                 RetornaSQLparaPrimeiroDiaMes = " DATEADD(DAY,-(DAY(" & strCampo & ")-1)," & strCampo & " ) "

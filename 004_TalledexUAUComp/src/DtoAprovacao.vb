@@ -905,7 +905,7 @@ Public Class DtoAprovacao
 
             ' An inclusion needs the include right on OBAPROVACAODEPTO; any other save needs the
             ' alter right.
-            validaPermissao = permissao.UsuarioPossuiPermissao(usuarioLogado, "OBAPROVACAODEPTO", If(inclusao, EnumPermissaoUAU.IncluirRegistro, EnumPermissaoUAU.AlterarRegistro))
+            validaPermissao = permissao.UsuarioPossuiPermissao(usuarioLogado, "OBAPROVACAODEPTO", If(inclusao, EnumPermissaoUAU.Inclusao, EnumPermissaoUAU.Alteracao))
             If Not validaPermissao.TemPermissao Then
                 resultadoExecucao.AddMensagem(validaPermissao.MensValidacao)
                 resultadoExecucao.Sucesso = False

@@ -154,7 +154,7 @@ Public Class DtoDadosAprovacaoContrato
             sql &= String.Format(" FROM AprovacaoContrato ")
             sql &= String.Format(" INNER JOIN Contratos On Contratos.Empresa_Cont = AprovacaoContrato.Empresa_ApCont ")
             sql &= String.Format("                      And Contratos.Cod_cont = AprovacaoContrato.CodCont_ApCont ")
-            sql &= String.Format(" AND NOT EXISTS ( SELECT NULL FROM AprovEmpresa WHERE Empresa_ApEmp = Empresa_ApCont AND Obra_ApEmp = Obra_Cont AND Tipo_ApEmp = " & Constantes.AprovacaoEmpresaOrigem.Contrato & ")")
+            sql &= String.Format(" AND NOT EXISTS ( SELECT NULL FROM AprovEmpresa WHERE Empresa_ApEmp = Empresa_ApCont AND Obra_ApEmp = Obra_Cont AND Tipo_ApEmp = " & EnTipoAprovacaoDepto.ContratoServMat & ")")
             sql &= String.Format(" AND NOT EXISTS ( SELECT NULL FROM ObraAprovacoes WHERE Empresa_oa = Empresa_ApCont AND Obra_oa = Obra_Cont AND NumAprovContrato_oa >= 0 )")
             sql &= String.Format(" WHERE Empresa_Cont = @CodigoEmpresa  ")
 
@@ -469,7 +469,7 @@ Public Class DtoDadosAprovacaoContrato
                 .Joins.Add("SELECT * FROM fn_ListEmpObr('" & Replace(empresaObra, "'", "''") & "',',')", "EmpObras", JoinParameter.enumJoinType.Inner, True)
                 .Joins("EmpObras").AddJoinCondition(.Joins("AprovEmpresa"), AprovEmpresa.Parameters.Empresa_ApEmp).JoinColumn = "Empresa"
 
-                .Where.Status_usr.Value = Constantes.Usuario.Ativo
+                .Where.Status_usr.Value = GerUsuarios.EnumStatusUsuario.Ativo
                 .Where.Status_usr.UseParameter = False
 
                 whereParam = repoAprovacao.Where.Tipo_ApEmp
@@ -526,7 +526,7 @@ Public Class DtoDadosAprovacaoContrato
                 .Joins.Add("SELECT * FROM fn_ListEmpObr('" & Replace(empresaObra, "'", "''") & "',',')", "EmpObras", JoinParameter.enumJoinType.Inner, True)
                 .Joins("EmpObras").AddJoinCondition(.Joins("AprovEmpresa"), AprovEmpresa.Parameters.Empresa_ApEmp).JoinColumn = "Empresa"
 
-                .Where.Status_usr.Value = Constantes.Usuario.Ativo
+                .Where.Status_usr.Value = GerUsuarios.EnumStatusUsuario.Ativo
                 .Where.Status_usr.UseParameter = False
 
                 whereParam = repoAprovacao.Where.Tipo_ApEmp
@@ -571,7 +571,7 @@ Public Class DtoDadosAprovacaoContrato
                 .Joins.Add("Departamentos", JoinParameter.enumJoinType.Left)
                 .Joins("Departamentos").AddJoinCondition(.Joins("UsrLot"), UsrLot.Parameters.Depto_ul).JoinColumn = "Cod_cad"
 
-                .Where.Status_usr.Value = Constantes.Usuario.Ativo
+                .Where.Status_usr.Value = GerUsuarios.EnumStatusUsuario.Ativo
                 .Where.Status_usr.UseParameter = False
 
             End With

@@ -732,7 +732,7 @@ Imports UAUADODB
 				.Insumo = insumo
 				.ItemDoPedido = itemPed
 				.NumeroDoPedido = numPedido
-				.TipoDoProcesso = EnTipoDeProcessoDaAprovacao.PedidoCompraEItensDeRequisição
+				.TipoDoProcesso = EnTipoAprovacao.PedidoDeCompraMaterial
 				.EstruturaAprovacao = Talledex.UAU.Comp.Aprovacao.Enumeradores.EnEstruturaAprovacao.EstruturaPedido
 				.QuantidadeAprovacao = qtdAprov
 				.UsuarioLogado = usuario

@@ -959,9 +959,9 @@ Public Class DtoDadosAprovacaoRequisicaoCompra
             End If
 
             ' Runs after the delete, so justifications referenced only by the removed approvals
-            ' are no longer linked. Origin below 3 selects the PedidoDeCompra type and any other
+            ' are no longer linked. Origin below 3 selects the PedidoDeCompraMaterial type and any other
             ' origin PedidoDeCompraServico, for material and service items alike.
-            resultado = geraAprova.ExcluirJustificativaSemVinculoComAprovacoes(If(loc.ConsultarRequisicaoPorChave(empresa, numPedido, obra).Origem_ReqComp < 3, EnTipoAprovacao.PedidoDeCompra, EnTipoAprovacao.PedidoDeCompraServico), -1)
+            resultado = geraAprova.ExcluirJustificativaSemVinculoComAprovacoes(If(loc.ConsultarRequisicaoPorChave(empresa, numPedido, obra).Origem_ReqComp < 3, EnTipoAprovacao.PedidoDeCompraMaterial, EnTipoAprovacao.PedidoDeCompraServico), -1)
 
             If (resultado.Sucesso = False) Then
                 tr.RollbackTransaction()

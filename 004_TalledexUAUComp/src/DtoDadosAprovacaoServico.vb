@@ -587,7 +587,7 @@ Public Class DtoDadosAprovacaoServico
                 .CodigoDaObra = obra
                 .ItemDoPedido = numPedido
                 .NumeroDoServico = servico
-                .TipoDoProcesso = enuTipoProcessoPedido.Servico
+                .TipoDoProcesso = EnTipoAprovacao.PedidoDeCompraServico
                 .EstruturaAprovacao = 1
                 .QuantidadeAprovacao = qtdeRegistros
                 .UsuarioLogado = usuario
@@ -629,7 +629,7 @@ Public Class DtoDadosAprovacaoServico
                 ' All pending rows share one justification record, which is inserted only when
                 ' there is at least one pending entry.
                 If UBound(aprovs) > -1 Then
-                    nJustAprov = aprovacao.InserirJustificativaAprovacao(dadosAprovacao.ChaveJustificativaAprovacao, enuTipoProcessoPedido.Servico, DirectCast(dadosAprovacao, DtoDadosAprovacaoServico).UsuarioLogado)
+                    nJustAprov = aprovacao.InserirJustificativaAprovacao(dadosAprovacao.ChaveJustificativaAprovacao, EnTipoAprovacao.PedidoDeCompraServico, DirectCast(dadosAprovacao, DtoDadosAprovacaoServico).UsuarioLogado)
                 End If
 
                 'Inicia o processo de atribuição das aprovações pendentes para o usuário logado
@@ -714,7 +714,7 @@ Public Class DtoDadosAprovacaoServico
                 Return result
             End If
 
-            If (repAutorizacao.VerificarEmpresaControlaSequenciaEstruturaAprovacao(empresa, enuTipoProcessoPedido.Servico, obra).Sucesso) Then
+            If (repAutorizacao.VerificarEmpresaControlaSequenciaEstruturaAprovacao(empresa, EnTipoAprovacao.PedidoDeCompraServico, obra).Sucesso) Then
                 itemAprov = ger.ConsultarItemPedidoDeServicoPorChave(empresa, pedido, obra, servico)
                 If itemAprov.RowCount > 0 Then
                     If itemAprov.Confirmado_ServTemp = 1 Then

@@ -168,7 +168,7 @@ Partial Public Class GerAcompExecContrato
 
         Try
             Using oGerPermissao As New GerPermissoes
-                validacao = oGerPermissao.UsuarioPossuiPermissao(usuarioLogado, empresaAtiva, acompServ.Obra, TelasUAU.OBACSERV, Seguranca.EnumPermissaoUAU.Exclusao)
+                validacao = oGerPermissao.UsuarioPossuiPermissao(usuarioLogado, empresaAtiva, acompServ.Obra, TelasUAU.OBACSERV, EnumPermissaoUAU.Exclusao)
 
                 If Not validacao.TemPermissao Then
                     resultadoValidacao.AcompValido = False

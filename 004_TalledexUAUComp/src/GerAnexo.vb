@@ -68,8 +68,8 @@ Partial Public Class GerAnexo
     <DispId(1)>
     Public Function AtualizarVinculos(ByVal tpAnexo As TipoAnexo,
                                       ByVal constanteChave As String,
-                                      ByVal empresa As String,
-                                      ByVal podeExecutar As Boolean) As String
+                                      Optional ByVal empresa As String = "",
+                                      Optional ByVal podeExecutar As Boolean = True) As String
 
         ' An empty or null key touches nothing and returns an empty script.
         If (String.IsNullOrEmpty(constanteChave)) Then Return String.Empty

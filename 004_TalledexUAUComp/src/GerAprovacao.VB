@@ -78,9 +78,9 @@ Inherits DtoAprovacao
                                 listaEstruturaDeAprovacao = DirectCast(dadosAprovacao, DtoDadosAprovacaoContrato).ListarEstruturaDeAprovacaoPorFaixaValor(DirectCast(dadosAprovacao, DtoDadosAprovacaoContrato), rsAprovEmpresa)
                             End If
 
-                        Case EnTipoAprovacao.PedidoCompra
+                        Case EnTipoAprovacao.PedidoDeCompraMaterial
                             msgCriterio = "Tipo do controle de aprovação " &
-                            If(DirectCast(rsAprovEmpresa, _AprovEmpresa).Tipo_ApEmp = EnTipoAprovacao.ItemExtrapolado, "[6 - Item extrapolado] ", "[1 - Pedido de compra] ") &
+                            If(DirectCast(rsAprovEmpresa, _AprovEmpresa).Tipo_ApEmp = EnTipoAprovacaoDepto.PedidoExtrapolado, "[6 - Item extrapolado] ", "[1 - Pedido de compra] ") &
                             If(Not String.IsNullOrEmpty(DirectCast(rsAprovEmpresa, _AprovEmpresa).Obra_ApEmp), "por obra.", "por empresa.")
 
                             If numEstFaixaValor = 0 Then
@@ -89,7 +89,7 @@ Inherits DtoAprovacao
                                 listaEstruturaDeAprovacao = DirectCast(dadosAprovacao, DtoDadosAprovacaoPedidoCompra).ListarEstruturaDeAprovacaoPorFaixaValor(DirectCast(dadosAprovacao, DtoDadosAprovacaoPedidoCompra), rsAprovEmpresa)
                             End If
 
-                        Case EnTipoAprovacao.RegistroServico
+                        Case EnTipoAprovacao.PedidoDeCompraServico
                             msgCriterio = "Tipo do controle de aprovação " &
                                     "[1 - Pedido de compra] " &
                                     If(Not String.IsNullOrEmpty(DirectCast(rsAprovEmpresa, _AprovEmpresa).Obra_ApEmp), "por obra.", "por empresa.")
@@ -102,7 +102,7 @@ Inherits DtoAprovacao
 
                         Case EnTipoAprovacao.RequisicaoCompra
                             msgCriterio = "Tipo do controle de aprovação " &
-                                If(DirectCast(rsAprovEmpresa, _AprovEmpresa).Tipo_ApEmp = EnTipoAprovacao.ItemExtrapolado, "[6 - Item extrapolado] ", "[7 - Requisição de compra] ") &
+                                If(DirectCast(rsAprovEmpresa, _AprovEmpresa).Tipo_ApEmp = EnTipoAprovacaoDepto.PedidoExtrapolado, "[6 - Item extrapolado] ", "[7 - Requisição de compra] ") &
                                 If(Not String.IsNullOrEmpty(DirectCast(rsAprovEmpresa, _AprovEmpresa).Obra_ApEmp), "por obra.", "por empresa.")
 
                             If numEstFaixaValor = 0 Then
@@ -111,9 +111,9 @@ Inherits DtoAprovacao
                                 listaEstruturaDeAprovacao = DirectCast(dadosAprovacao, DtoDadosAprovacaoRequisicaoCompra).ListarEstruturaDeAprovacaoPorFaixaValor(DirectCast(dadosAprovacao, DtoDadosAprovacaoRequisicaoCompra), rsAprovEmpresa)
                             End If
 
-                        Case EnTipoAprovacao.FaturamentoReqPedComp
+                        Case EnTipoAprovacao.FaturamentoDireto
                             msgCriterio = "Tipo do controle de aprovação " &
-                            If(DirectCast(rsAprovEmpresa, _AprovEmpresa).Tipo_ApEmp = EnTipoAprovacao.ItemExtrapolado, "[6 - Item extrapolado] ", "[10 - Faturamento direto] ") &
+                            If(DirectCast(rsAprovEmpresa, _AprovEmpresa).Tipo_ApEmp = EnTipoAprovacaoDepto.PedidoExtrapolado, "[6 - Item extrapolado] ", "[10 - Faturamento direto] ") &
                             If(Not String.IsNullOrEmpty(DirectCast(rsAprovEmpresa, _AprovEmpresa).Obra_ApEmp), "por obra.", "por empresa.")
 
                             If numEstFaixaValor = 0 Then
@@ -150,7 +150,7 @@ Inherits DtoAprovacao
                                 listaEstruturaDeAprovacao = DirectCast(dadosAprovacao, DtoDadosAprovacaoPainel).ListarEstruturaDeAprovacaoPorFaixaValor(DirectCast(dadosAprovacao, DtoDadosAprovacaoPainel), rsAprovEmpresa)
                             End If
 
-                        Case EnTipoAprovacao.SimulacaoConfirmacao
+                        Case EnTipoAprovacao.ConfirmacaoCotacao
                             msgCriterio = "Tipo do controle de aprovação [5 - Confirmação de cotação] " &
                                 If(Not String.IsNullOrEmpty(DirectCast(rsAprovEmpresa, _AprovEmpresa).Obra_ApEmp), "por obra.", "por empresa.")
 

@@ -312,8 +312,8 @@ Partial Public Class GerAprovacaoPlanejamento
                 If empresasObrasSeparadas.Count = 0 OrElse empresasObrasSeparadas.Contains(empresaObra) Then
                     resultado.Sucesso = True
 
-                    dadosAprovacao.TipoDoProcesso = EnTipoProcesso.Planejamento
-                    dadosAprovacao.EstruturaAprovacao = EnEstruturaAprovacao.Planejamento
+                    dadosAprovacao.TipoDoProcesso = EnTipoAprovacao.Planejamento
+                    dadosAprovacao.EstruturaAprovacao = EnTipoAprovacaoDepto.Planejamento
                     dadosAprovacao.Acao = EnAcao.Aprovacao
                     dadosAprovacao.ValorImpactoSolicitacaoPlanejamento = solicitacoes.GetColumn("ValorImpactoCustoObra_sap")
                     dadosAprovacao.NumeroDaSolicitacao = solicitacoes.GetColumn("Num_sap")

@@ -13,10 +13,10 @@ Public Class GerAssinaturaDigital
     ''' One Envelopes instance per component, created in the constructor and shared by all
     ''' calls.
     ''' </summary>
-    Private ReadOnly envelopesSenior As Envelopes
+    Private ReadOnly envelopesSenior As DocumentosDigitais.SeniorSign.Envelopes
 
     Sub New()
-        envelopesSenior = New Envelopes
+        envelopesSenior = New DocumentosDigitais.SeniorSign.Envelopes
     End Sub
 
     Public Enum enTipoProcessoVinculoAssinatura

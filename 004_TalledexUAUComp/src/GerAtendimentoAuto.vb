@@ -172,7 +172,7 @@ Imports Talledex.UAU.Repositorio.MetodosGerais
                 .UsrRespon_atd = usuarioLogado
                 .DataCad_atd = Date.Now
                 .NumCcm_atd = confAtendAuto.NumCcm_caa
-                .Status_atd = AtendimentoStatus.Pendentes
+                .Status_atd = Enumeradores.AtendimentoStatus.Pendentes
 
                 .CodPes_atd = codPes
                 .RetorAten_atd = 0

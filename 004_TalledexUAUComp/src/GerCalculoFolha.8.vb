@@ -14,7 +14,10 @@ Imports Microsoft.VisualBasic.CompilerServices
 Partial Public Class GerCalculoFolha
 
 #Region "Constantes"
+    ' Repeat of DEZEMBRO in GerCalculoFolha.19.vb.
+#If False Then
     Private Const DEZEMBRO As Integer = 12
+#End If
 #End Region
 #Region "Métodos Private"
 

@@ -361,7 +361,7 @@ Public Class GerCalculoRescisao
     ''' pass.
     ''' </summary>
     Public Function RetornaFiltroRescisaoComplementarAposDesligamento() As String
-        Return "( Complementar_Res = 1 AND " & RetornaSQLparaPrimeiroDiaMes("DataSefip_Res") & " > " & RetornaSQLparaPrimeiroDiaMes("DataRescisao_Res") & ")"
+        Return "( Complementar_Res = 1 AND " & ConversaoDatas.RetornaSQLparaPrimeiroDiaMes("DataSefip_Res") & " > " & ConversaoDatas.RetornaSQLparaPrimeiroDiaMes("DataRescisao_Res") & ")"
     End Function
 
     Public Function RetornaFiltroViewRescisaoComplementarAposDesligamento(ByVal NomeTabela As String) As String
@@ -375,7 +375,7 @@ Public Class GerCalculoRescisao
     Public Function RetornaFiltroRescisaoComplementarNoMesDoDesligamento() As String
         ' Same month truncation as above; passes complementary rows whose SEFIP month equals the
         ' termination month.
-        Return "( Complementar_Res = 1 AND " & RetornaSQLparaPrimeiroDiaMes("DataSefip_Res") & " = " & RetornaSQLparaPrimeiroDiaMes("DataRescisao_Res") & ")"
+        Return "( Complementar_Res = 1 AND " & ConversaoDatas.RetornaSQLparaPrimeiroDiaMes("DataSefip_Res") & " = " & ConversaoDatas.RetornaSQLparaPrimeiroDiaMes("DataRescisao_Res") & ")"
     End Function
 
     Public Function RetornaFiltroViewRescisaoComplementarNoMesDoDesligamento(ByVal NomeTabela As String) As String

@@ -15,6 +15,209 @@ Public Class GerContratos
         Return objContratos
     End Function
 
+    ''' <summary>
+    ''' Kind of an addition or discount on a process (0 addition, 1 discount).
+    ''' </summary>
+    Public Enum TipoAcresDesc
+        Acrescimo = 0
+        Desconto = 1
+    End Enum
+
+    ''' <summary>
+    ''' The items of the contract that stand for the given service.
+    ''' </summary>
+    Public Function ConsultarItensContratoPorServ_Itens(ByVal empresa As Short, ByVal contrato As Integer, ByVal servico As String) As ItensContrato
+        Dim objItens As New ItensContrato
+        With objItens.Where
+            .Empresa_itens.Value = empresa
+            .Contrato_itens.Value = contrato
+            .Serv_itens.Value = servico
+        End With
+        objItens.Query.Load("AND")
+        Return objItens
+    End Function
+
+    ''' <summary>
+    ''' The contract advances paid by the process of the work.
+    ''' </summary>
+    Public Function ConsultarAdiantamentoContrato(ByVal empresa As Short, ByVal obra As String, ByVal processo As Integer) As AdiantamentoContrato
+        Dim objAdiant As New AdiantamentoContrato
+        With objAdiant.Where
+            .Empresa_AdCont.Value = empresa
+            .Obra_AdCont.Value = obra
+            .NumProc_AdCont.Value = processo
+        End With
+        objAdiant.Query.Load("AND")
+        Return objAdiant
+    End Function
+
+    ''' <summary>
+    ''' The contract advances paid by the process, each with its contract's Objeto_cont.
+    ''' </summary>
+    Public Function ConsultarContratoPorProcessoAdiantamento(ByVal empresa As Short, ByVal obra As String, ByVal processo As Integer) As AdiantamentoContrato
+        Dim objAdiant As New AdiantamentoContrato
+        Dim params As New System.Collections.Specialized.ListDictionary
+        params.Add(AdiantamentoContrato.Parameters.Empresa_AdCont, empresa)
+        params.Add(AdiantamentoContrato.Parameters.Obra_AdCont, obra)
+        params.Add(AdiantamentoContrato.Parameters.NumProc_AdCont, processo)
+        objAdiant.LoadFromSql("SELECT AdiantamentoContrato.*, Contratos.Objeto_cont FROM AdiantamentoContrato " &
+                              "INNER JOIN Contratos ON Empresa_cont = Empresa_AdCont AND Cod_cont = Contrato_AdCont " &
+                              "WHERE Empresa_AdCont = @Empresa_AdCont AND Obra_AdCont = @Obra_AdCont AND NumProc_AdCont = @NumProc_AdCont", params)
+        Return objAdiant
+    End Function
+
+    ''' <summary>
+    ''' The next advance number of the contract: one above the highest, 1 for the first.
+    ''' </summary>
+    Public Function RetornaProxNumAdiant(ByVal empresa As Short, ByVal contrato As Integer) As Integer
+        Dim objAdiant As New AdiantamentoContrato
+        Dim params As New System.Collections.Specialized.ListDictionary
+        params.Add(AdiantamentoContrato.Parameters.Empresa_AdCont, empresa)
+        params.Add(AdiantamentoContrato.Parameters.Contrato_AdCont, contrato)
+        objAdiant.LoadFromSql("SELECT COALESCE(MAX(Num_AdCont), 0) + 1 AS ProxNum FROM AdiantamentoContrato " &
+                              "WHERE Empresa_AdCont = @Empresa_AdCont AND Contrato_AdCont = @Contrato_AdCont", params)
+        Return CInt(objAdiant.GetColumn("ProxNum"))
+    End Function
+
+    Public Sub GravarAdiantamento(ByVal adiantamento As AdiantamentoContratoInfo)
+        Dim objAdiant As New AdiantamentoContrato
+        objAdiant.Insert(adiantamento)
+    End Sub
+
+    ''' <summary>
+    ''' The planning links of the contract (ContratoPl rows whose CodCont_ContPl is the contract).
+    ''' </summary>
+    Public Function ConsultarContratoPl(ByVal empresa As Short, ByVal contrato As Integer) As ContratoPl
+        Dim objContratoPl As New ContratoPl
+        With objContratoPl.Where
+            .Empresa_ContPl.Value = empresa
+            .CodCont_ContPl.Value = contrato
+        End With
+        objContratoPl.Query.Load("AND")
+        Return objContratoPl
+    End Function
+
+    Public Function ConsultarContratoPlPorChave(ByVal empresa As Short, ByVal obra As String, ByVal numContrato As Integer, ByVal produto As Integer,
+                                                ByVal contratoPl As Integer, ByVal item As String, ByVal servico As String, ByVal insumo As String) As ContratoPl
+        Dim objContratoPl As New ContratoPl
+        objContratoPl.LoadByPrimaryKey(numContrato, contratoPl, empresa, insumo, item, obra, produto, servico)
+        Return objContratoPl
+    End Function
+
+    Public Sub GravarAdContSi(ByVal adContSi As AdContSiInfo)
+        Dim objAdContSi As New AdContSi
+        objAdContSi.Insert(adContSi)
+    End Sub
+
+    Public Sub ExcluirAdContSi(ByVal adContSi As AdContSiInfo)
+        Dim objAdContSi As New AdContSi
+        objAdContSi.Delete(adContSi)
+    End Sub
+
+    ''' <summary>
+    ''' The advance items of the process that stand for the given input of the process.
+    ''' </summary>
+    Public Function ConsultarAdContSiPorItemProcesso(ByVal empresa As Short, ByVal obra As String, ByVal processo As Integer, ByVal insumo As String) As AdContSi
+        Dim objAdContSi As New AdContSi
+        With objAdContSi.Where
+            .Empresa_AdSi.Value = empresa
+            .Obra_AdSi.Value = obra
+            .NumProc_AdSi.Value = processo
+            .InsumoProc_AdSi.Value = insumo
+        End With
+        objAdContSi.Query.Load("AND")
+        Return objAdContSi
+    End Function
+
+    ''' <summary>
+    ''' Removes the measurement links (AdContSiMed) of one advance item of the contract.
+    ''' </summary>
+    Public Sub ExcluirVinculoAdContSiMedDoAdiantamentoContrato(ByVal empresa As Short, ByVal contrato As Integer, ByVal numAdContSi As Integer)
+        Dim objAdContSiMed As New AdContSiMed
+        With objAdContSiMed.Where
+            .Empresa_AdSiMed.Value = empresa
+            .Contrato_AdSiMed.Value = contrato
+            .NumAdContSi_AdSiMed.Value = numAdContSi
+        End With
+        objAdContSiMed.Query.DeleteFromQuery()
+    End Sub
+
+    Public Function ConsultarVincAdiantMedicaoPorChave(ByVal empresa As Short, ByVal contrato As Integer, ByVal numAdiant As Integer, ByVal medicao As Integer) As VincAdiantMedicao
+        Dim objVinc As New VincAdiantMedicao
+        objVinc.LoadByPrimaryKey(medicao, contrato, empresa, numAdiant)
+        Return objVinc
+    End Function
+
+    ''' <summary>
+    ''' The value of the advance already taken by measurements (sum of Valor_AdMed), 0 when none.
+    ''' </summary>
+    Public Function ConsultarTotalVincAdiantMedicaoPorEmpresaContratoENumAdiant(ByVal empresa As Short, ByVal contrato As Integer, ByVal numAdiant As Integer) As Double
+        Dim objVinc As New VincAdiantMedicao
+        Dim params As New System.Collections.Specialized.ListDictionary
+        params.Add(VincAdiantMedicao.Parameters.Empresa_AdMed, empresa)
+        params.Add(VincAdiantMedicao.Parameters.Contrato_AdMed, contrato)
+        params.Add(VincAdiantMedicao.Parameters.NumAdiant_AdMed, numAdiant)
+        objVinc.LoadFromSql("SELECT COALESCE(SUM(Valor_AdMed), 0) AS Total FROM VincAdiantMedicao " &
+                            "WHERE Empresa_AdMed = @Empresa_AdMed AND Contrato_AdMed = @Contrato_AdMed AND NumAdiant_AdMed = @NumAdiant_AdMed", params)
+        Return CDbl(objVinc.GetColumn("Total"))
+    End Function
+
+    ''' <summary>
+    ''' The value of all advances paid by the process already taken by measurements, 0 when none.
+    ''' </summary>
+    Public Function BuscarTotalVincAdiantMedicao(ByVal empresa As Short, ByVal obra As String, ByVal processo As Integer) As Double
+        Dim objVinc As New VincAdiantMedicao
+        Dim params As New System.Collections.Specialized.ListDictionary
+        params.Add(AdiantamentoContrato.Parameters.Empresa_AdCont, empresa)
+        params.Add(AdiantamentoContrato.Parameters.Obra_AdCont, obra)
+        params.Add(AdiantamentoContrato.Parameters.NumProc_AdCont, processo)
+        objVinc.LoadFromSql("SELECT COALESCE(SUM(Valor_AdMed), 0) AS Total FROM VincAdiantMedicao " &
+                            "INNER JOIN AdiantamentoContrato ON Empresa_AdCont = Empresa_AdMed AND Contrato_AdCont = Contrato_AdMed AND Num_AdCont = NumAdiant_AdMed " &
+                            "WHERE Empresa_AdCont = @Empresa_AdCont AND Obra_AdCont = @Obra_AdCont AND NumProc_AdCont = @NumProc_AdCont", params)
+        Return CDbl(objVinc.GetColumn("Total"))
+    End Function
+
+    ''' <summary>
+    ''' True when the process pays an advance of some contract; with seRelacionarContratoPl only
+    ''' contracts linked to the planning count. contratosVinc gets the contracts, comma separated.
+    ''' </summary>
+    Public Function VerificaProcAdContrato(ByVal empresa As Short, ByVal obra As String, ByVal processo As Integer,
+                                           Optional ByVal seRelacionarContratoPl As Boolean = False, Optional ByRef contratosVinc As String = "") As Boolean
+        Dim objAdiant As New AdiantamentoContrato
+        Dim params As New System.Collections.Specialized.ListDictionary
+        Dim sql As String = "SELECT Empresa_AdCont, Obra_AdCont, Contrato_AdCont FROM AdiantamentoContrato "
+        If seRelacionarContratoPl Then
+            sql &= "INNER JOIN ContratoPl ON Empresa_ContPl = Empresa_AdCont AND CodCont_ContPl = Contrato_AdCont "
+        End If
+        sql &= "WHERE Empresa_AdCont = @Empresa_AdCont AND Obra_AdCont = @Obra_AdCont AND NumProc_AdCont = @NumProc_AdCont " &
+               "GROUP BY Empresa_AdCont, Obra_AdCont, Contrato_AdCont"
+        params.Add(AdiantamentoContrato.Parameters.Empresa_AdCont, empresa)
+        params.Add(AdiantamentoContrato.Parameters.Obra_AdCont, obra)
+        params.Add(AdiantamentoContrato.Parameters.NumProc_AdCont, processo)
+        objAdiant.LoadFromSql(sql, params)
+        Do While Not objAdiant.DefaultView.EOF
+            contratosVinc &= objAdiant.GetColumn("Contrato_AdCont") & ", "
+            objAdiant.MoveNext()
+        Loop
+        If Len(contratosVinc) - 2 > 0 Then contratosVinc = Left(contratosVinc, Len(contratosVinc) - 2)
+        Return objAdiant.RowCount > 0
+    End Function
+
+    ''' <summary>
+    ''' Sets the total (Total_AdCont) of the advances of the contract paid by the process.
+    ''' </summary>
+    Public Sub AtualizarAdiantamentoContrato(ByVal empresa As Short, ByVal obra As String, ByVal processo As Integer, ByVal contrato As Integer, ByVal total As Double)
+        Dim objAdiant As New AdiantamentoContrato
+        Dim params As New System.Collections.Specialized.ListDictionary
+        params.Add(AdiantamentoContrato.Parameters.Total_AdCont, total)
+        params.Add(AdiantamentoContrato.Parameters.Empresa_AdCont, empresa)
+        params.Add(AdiantamentoContrato.Parameters.Obra_AdCont, obra)
+        params.Add(AdiantamentoContrato.Parameters.NumProc_AdCont, processo)
+        params.Add(AdiantamentoContrato.Parameters.Contrato_AdCont, contrato)
+        objAdiant.ExecuteSql("UPDATE AdiantamentoContrato SET Total_AdCont = @Total_AdCont " &
+                             "WHERE Empresa_AdCont = @Empresa_AdCont AND Obra_AdCont = @Obra_AdCont AND NumProc_AdCont = @NumProc_AdCont AND Contrato_AdCont = @Contrato_AdCont", params)
+    End Sub
+
 #Region "IDisposable Support"
     Private disposedValue As Boolean
 

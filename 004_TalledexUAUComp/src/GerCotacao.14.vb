@@ -128,7 +128,7 @@ Partial Public Class GerCotacao
 
                 ' The lead-time rule is enforced only for users without FIDATAPROC alteration
                 ' permission.
-                Dim permissaoFIDATAPROC As TeldeLin.PermissoesRetorno = gerPermissoesDal.UsuarioPossuiPermissao(UAUInfra.ContextoSeguranca.UsuarioUAU, EnumFuncoesUAUSenior.FIDATAPROC.GetStringValue, EnumPermissaoUAU.Alteracao)
+                Dim permissaoFIDATAPROC As Seguranca.ValidadePermissao = gerPermissoesDal.UsuarioPossuiPermissao(UAUInfra.ContextoSeguranca.UsuarioUAU, ProgramasPermUAU.FIDATAPROC, EnumPermissaoUAU.Alteracao)
                 If Not permissaoFIDATAPROC.TemPermissao Then
                     resultado = ValidarAntecedenciaDataParcelaFrete(empresa, obra, cotacao, 1, dataVencTransp, rs_1.Fields("CodEmp_trans").Value)
                     If resultado.Sucesso = False Then

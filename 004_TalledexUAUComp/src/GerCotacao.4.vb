@@ -331,7 +331,7 @@ Partial Public Class GerCotacao
         End Try
     End Sub
 
-    Public Sub ExcluirAprovacaoPedMat(codigoEmpresa As Short, codigoObra As String, codigoInsumo As String, numeroPedido As Integer, itemPedido As Short, usuarioAprovacao As String)
+    Public Sub ExcluirAprovacaoPedMat(codigoEmpresa As Short, codigoObra As String, codigoInsumo As String, numeroPedido As Integer, itemPedido As Short, Optional usuarioAprovacao As String = "")
         Try
             Dim objAprov As New AprovacaoPedMat
 

@@ -689,7 +689,7 @@ Public Class GerESocialEventos
 
     Public Function RetornarDatasDeValidadeEvento(infoEventoPendente As Repositorio.EventoPendenteInfo,
                                                   codigoEmpresa As Integer,
-                                                  codigoObra As String) As DtoDatasValidadeEvento
+                                                  Optional codigoObra As String = "") As DtoDatasValidadeEvento
         Try
             Dim oEventoConfirmado As New EventoConfirmado
             Dim datasValidade As New DtoDatasValidadeEvento()

@@ -317,7 +317,7 @@ Partial Public Class GerEmprestimoFunc
 
     End Function
 
-    Private Function ValidarPermissaoEmprestimo(ByVal usuario As String, ByVal tipoPermissao As Talledex.UAU.Comp.Seguranca.EnumPermissaoUAU) As ResultadoExecucao
+    Private Function ValidarPermissaoEmprestimo(ByVal usuario As String, ByVal tipoPermissao As EnumPermissaoUAU) As ResultadoExecucao
         'Cria o objeto de resultado do procedimento de validações'
         Dim oResultado As ResultadoExecucao
         'Cria um objeto de permissões de usuário para validação'

@@ -22,6 +22,7 @@ Partial Public Class GerFinanceiro
         Adiantamento = 2
     End Enum
 
+#If False Then
     Private Sub CarregarListaTarifaAuditoria(lista As DTOTarifaAuditoriaCategoriaCapInfo)
         Dim vetTarifaAuditoria = DaoFacadeFactory.GetInstance().CriarTarifaAuditoriaCategoriaCapDAO().BuscarTodos()
         lista.AddRange(vetTarifaAuditoria)
@@ -95,5 +96,6 @@ Partial Public Class GerFinanceiro
         Return entSaiEmpAplicInfo IsNot Nothing AndAlso entSaiEmpAplicInfo.Any()
 
     End Function
+#End If
 
 End Class

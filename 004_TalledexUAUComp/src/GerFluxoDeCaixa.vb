@@ -36,7 +36,9 @@ Partial Public Class GerFluxoDeCaixa
            End Set
        End Property
 
+#If False Then
        Public Event StatusProcessamentoFluxoCaixa As StatusProcessamentoFluxoCaixaEventHandler
+#End If
 
        ''' <summary>
        ''' One executor is shared by every instance of this class. It is created on the first read

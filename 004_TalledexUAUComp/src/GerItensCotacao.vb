@@ -1647,6 +1647,16 @@ Public Class GerItensCotacao
         Private _tipoFreteInsumo As Byte
         Private _infoPrecosComparativos As ItensCotComparativos_tempInfo
 
+        Public Sub New()
+        End Sub
+
+        ''' <summary>
+        ''' Wraps the given item.
+        ''' </summary>
+        Public Sub New(ByVal itensCotTemp As ItensCot_tempInfo)
+            _ItensCotTemp = itensCotTemp
+        End Sub
+
         Public Property ItensCotTemp() As ItensCot_tempInfo
             Get
                 Return _ItensCotTemp
@@ -1774,6 +1784,34 @@ Public Class GerItensCotacao
             Set(ByVal Value As ItemPedSIInfo)
                 _InfoItemPedSI = Value
             End Set
+        End Property
+        ''' <summary>
+        ''' The key of the order item the link belongs to, read from InfoItemPedSI.
+        ''' </summary>
+        Public ReadOnly Property Empresa() As Short
+            Get
+                Return _InfoItemPedSI.Empresa_pedsi
+            End Get
+        End Property
+        Public ReadOnly Property Obra() As String
+            Get
+                Return _InfoItemPedSI.Obra_pedsi
+            End Get
+        End Property
+        Public ReadOnly Property Servico() As String
+            Get
+                Return _InfoItemPedSI.Servico_pedsi
+            End Get
+        End Property
+        Public ReadOnly Property NumPedido() As Integer
+            Get
+                Return _InfoItemPedSI.NumPedido_pedsi
+            End Get
+        End Property
+        Public ReadOnly Property ItemPed() As Short
+            Get
+                Return _InfoItemPedSI.ItemPed_pedsi
+            End Get
         End Property
         Public Property numAcordoCorporativo() As Integer
             Get

@@ -39,14 +39,14 @@ Partial Public Class GerItensPedidos
                 ' type are dropped from the returned list, so callers get back only material,
                 ' service and material-service items.
                 listaItemPedido = (From I In listaItemPedido
-                                   Where I.TipoPedido = TipoPedido.Material Or I.TipoPedido = TipoPedido.Servico Or I.TipoPedido = TipoPedido.Material_Servico
+                                   Where I.TipoPedido = Enumeradores.TipoPedido.Material Or I.TipoPedido = Enumeradores.TipoPedido.Servico Or I.TipoPedido = Enumeradores.TipoPedido.Material_Servico
                                    Select I).ToList()
 
 
                 For Each itemPedido As ItemPedidoValidacao In listaItemPedido
                     ' The last argument tells the lead-time rule whether the item is a service
                     ' order.
-                    tipoPedidoLeadTime = RetornarTipoPedidoLeadTimeAprovacao(itemPedido.DataEntrega, dataLeadTimeAprovacao, itemPedido.TipoPedido, itemPedido.TipoPedido = TipoPedido.Servico)
+                    tipoPedidoLeadTime = RetornarTipoPedidoLeadTimeAprovacao(itemPedido.DataEntrega, dataLeadTimeAprovacao, itemPedido.TipoPedido, itemPedido.TipoPedido = Enumeradores.TipoPedido.Servico)
                     ' A result of -1 means the order type stays as it is. A result equal to
                     ' Material_Servico produces the "emergencial" message, and any other
                     ' non-negative result produces the "não emergencial" one.
@@ -54,7 +54,7 @@ Partial Public Class GerItensPedidos
                         ' Only a failure is written. Items whose type does not change keep
                         ' whatever ResultadoValidacao and MensagemValidacao they already had.
                         itemPedido.ResultadoValidacao = False
-                        msgValidacao = IIf(tipoPedidoLeadTime = TipoPedido.Material_Servico, "O pedido foi alterado para emergencial, pois a data de entrega está menor", "O pedido foi alterado para não emergencial, pois a data de entrega está maior")
+                        msgValidacao = IIf(tipoPedidoLeadTime = Enumeradores.TipoPedido.Material_Servico, "O pedido foi alterado para emergencial, pois a data de entrega está menor", "O pedido foi alterado para não emergencial, pois a data de entrega está maior")
                         itemPedido.MensagemValidacao = msgValidacao + " que o lead time de aprovação."
                     End If
                 Next
@@ -394,7 +394,7 @@ Partial Public Class GerItensPedidos
             With gerItemPedSI
                 ' Order items are joined to inputs through the linked input (InsVinc_pedsi), not
                 ' through the order item's own input.
-                .Joins.Add(gerInsumo.InfoEntityName, Infra.InfoBase.Enumeradores.enumJoinType.InnerJoin)
+                .Joins.Add(gerInsumo.InfoEntityName, JoinParameter.enumJoinType.InnerJoin)
                 .Joins(gerInsumo.InfoEntityName).Empresa_pedsi.JoinColumn = gerInsumo.Where.Empresa_ins.Column
                 .Joins(gerInsumo.InfoEntityName).Obra_pedsi.JoinColumn = gerInsumo.Where.Obra_ins.Column
                 .Joins(gerInsumo.InfoEntityName).InsVinc_pedsi.JoinColumn = gerInsumo.Where.Cod_ins.Column
@@ -445,7 +445,7 @@ Partial Public Class GerItensPedidos
                 .Where.Insumo_temp.Value = codigoInsumo
                 ' Every item of the quotation is returned except those of the given order. The
                 ' result is ordered by quantity, smallest first.
-                .Where.NumPedido_temp.Operator = Infra.InfoBase.Enumeradores.OperandsType.Different_Of
+                .Where.NumPedido_temp.Operator = WhereParameter.Operand.NotEqual
                 .Where.NumPedido_temp.Value = numeroPedido
                 .Query.AddOrderBy("Qtde_temp", WhereParameter.Dir.ASC)
 
@@ -482,7 +482,7 @@ Partial Public Class GerItensPedidos
                 .Where.Serv_ServTemp.Value = codigoServico
                 ' Every service item of the quotation is returned except those of the given order.
                 ' The result is ordered by quantity, smallest first.
-                .Where.NumPedido_ServTemp.Operator = Infra.InfoBase.Enumeradores.OperandsType.Different_Of
+                .Where.NumPedido_ServTemp.Operator = WhereParameter.Operand.NotEqual
                 .Where.NumPedido_ServTemp.Value = numeroPedido
                 .Query.AddOrderBy("Qtde_ServTemp", WhereParameter.Dir.ASC)
                 .Query.Load("AND")
@@ -509,7 +509,7 @@ Partial Public Class GerItensPedidos
 
             ' Relaciona as tabelas
             With gerItensPedido
-                .Joins.Add(gerPedido.InfoEntityName, Infra.InfoBase.Enumeradores.enumJoinType.InnerJoin)
+                .Joins.Add(gerPedido.InfoEntityName, JoinParameter.enumJoinType.InnerJoin)
                 .Joins(gerPedido.InfoEntityName).Empresa_temp.JoinColumn = gerPedido.Where.Empresa_ped.Column
                 .Joins(gerPedido.InfoEntityName).Obra_temp.JoinColumn = gerPedido.Where.Obra_ped.Column
                 .Joins(gerPedido.InfoEntityName).NumPedido_temp.JoinColumn = gerPedido.Where.Cod_ped.Column

@@ -186,7 +186,7 @@ Partial Public Class GerItensPedidos
 
             End If
 
-            If tipoPedido <> Aprovacao.Enumeradores.EnTipoPedido.Todos Then
+            If tipoPedido <> Aprovacao.Enumeradores.EnTipoPedido.Material_Servico Then
 
                 strSql.Append(String.Format(" AND Tipo_ped IN ({0})", MontarStringTipoPedidoConcatenado(tipoPedido)))
 

@@ -106,7 +106,7 @@ Partial Public Class GerItensPedidos
                                                       ByVal cargo As String) As DataSet
 
         Dim recItemPed As New Repositorio.ItensCot_temp
-        Dim GerApr As New Comp.Aprovacao.GerAprovacoesPendentes
+        Dim GerApr As New GerAprovacoesPendentes
         Dim listaPedidosCom As String
         Dim listaPedidosSC As String
         Dim objGerObras As New GerObras
@@ -159,7 +159,7 @@ Partial Public Class GerItensPedidos
                                                       ByVal TipoPedido As Integer) As List(Of ItensPedidosDTO)
 
         Dim recItemPed As New Repositorio.ItensCot_temp
-        Dim GerApr As New Comp.Aprovacao.GerAprovacoesPendentes
+        Dim GerApr As New GerAprovacoesPendentes
         Dim listaPedidosCom As String
         Dim listaPedidosSC As String
         Dim objGerObras As New GerObras
@@ -213,7 +213,7 @@ Partial Public Class GerItensPedidos
                                                                   ByVal empresaObra As String, _
                                                                   ByVal departamento As String, _
                                                                   ByVal cargo As String) As String
-        Dim GerApr As New Comp.Aprovacao.GerAprovacoesPendentes
+        Dim GerApr As New GerAprovacoesPendentes
         Dim listaPedidos As String = ""
         Try
             'BUSCAR TODOS OS PEDIDOS DE MODULES 1 e 6 DE MATERIAL PENDENTES DELE
@@ -222,13 +222,13 @@ Partial Public Class GerItensPedidos
             For j As Integer = 0 To UBound(Tipomat)
 
                 ' Each type and module pair gets its own instance and filter.
-                GerApr = New Comp.Aprovacao.GerAprovacoesPendentes()
+                GerApr = New GerAprovacoesPendentes()
                 GerApr.CriaInstanciaComFiltro(usuario, "", empresaObra, 1, Tipomat(j), departamento, cargo)
                 ' A comma is appended after every lookup, even an empty one. The result therefore
                 ' always ends with a comma and can contain empty entries such as ",,".
                 listaPedidos = listaPedidos + GerApr.CriarListaAprovacaoPendentes(Aprovacao.Enumeradores.EnTipoConsultaAprovacao.Pendentes) + ","
 
-                GerApr = New Comp.Aprovacao.GerAprovacoesPendentes()
+                GerApr = New GerAprovacoesPendentes()
                 GerApr.CriaInstanciaComFiltro(usuario, "", empresaObra, 6, Tipomat(j), departamento, cargo)
                 listaPedidos = listaPedidos + GerApr.CriarListaAprovacaoPendentes(Aprovacao.Enumeradores.EnTipoConsultaAprovacao.Pendentes) + ","
 
@@ -243,7 +243,7 @@ Partial Public Class GerItensPedidos
                                                                   ByVal empresaObra As String, _
                                                                   ByVal departamento As String, _
                                                                   ByVal cargo As String) As String
-        Dim GerApr As New Comp.Aprovacao.GerAprovacoesPendentes
+        Dim GerApr As New GerAprovacoesPendentes
         Dim listaPedidos As String = ""
 
         Try
@@ -252,7 +252,7 @@ Partial Public Class GerItensPedidos
             Dim Tiposervico() As String = Split("2,11,12,13,15,16", ",")
 
             For j As Integer = 0 To UBound(Tiposervico)
-                GerApr = New Comp.Aprovacao.GerAprovacoesPendentes()
+                GerApr = New GerAprovacoesPendentes()
                 GerApr.CriaInstanciaComFiltro(usuario, "", empresaObra, 1, Tiposervico(j), departamento, cargo)
                 listaPedidos = listaPedidos + GerApr.CriarListaAprovacaoPendentes(Aprovacao.Enumeradores.EnTipoConsultaAprovacao.Pendentes) + ","
             Next

@@ -1,7 +1,10 @@
 Imports Talledex.UAU.Repositorio
 Partial Public Class GerItensSimuladosConf
 
+    ' Repeat of ListaItensDoProcessoReaprov in GerItensSimuladosConf.vb, which stays beside its field.
+#If False Then
     Public Property ListaItensDoProcessoReaprov() As List(Of DadosItemOCReaproveitamento)
+#End If
     ''' <summary>
     ''' Builds new service order items from processed items that still have quantity, limited by
     ''' what is left on each original order item after earlier reuse. Remaining quantities are

@@ -38,4 +38,7 @@ Public Class DadosItemOCReaproveitamento
     ''' Decimal keeps fractional quantities exact, with no floating-point rounding.
     ''' </summary>
     Public Property QtdeProc As Decimal
+    Public Property QtdeCot_Temp As Double
+    Public Property Cotacao_Temp As Integer
+    Public Property CodInsumo As String
 End Class

@@ -240,7 +240,7 @@ Public Class GerJornadaDeTrabalho
     ''' </summary>
     ''' <param name="trabalhoDTO">DTO que reune as informações de horário e semana fixa</param>
     ''' <returns></returns>
-    Public Function GravarQuadroHorario(trabalhoDTO As ct) As ResultadoExecucao
+    Public Function GravarQuadroHorario(trabalhoDTO As HorarioTrabalhoDTO) As ResultadoExecucao
         Try
             trabalhoDTO.HorarioTrabalho.UsrAlt_HorTr = trabalhoDTO.UsuarioLogado
             trabalhoDTO.HorarioTrabalho.DataAlt_HorTr = Date.Now
@@ -393,7 +393,7 @@ Public Class GerJornadaDeTrabalho
     ''' </summary>
     ''' <param name="horarioDto"></param>
     ''' <returns></returns>
-    Public Function ValidarJornadaTrabalhoGrupoTipoJornada(horarioDto As ct) As ResultadoExecucao
+    Public Function ValidarJornadaTrabalhoGrupoTipoJornada(horarioDto As HorarioTrabalhoDTO) As ResultadoExecucao
 
         Try
 
@@ -1077,7 +1077,7 @@ Public Class GerJornadaDeTrabalho
     ''' </summary>
     ''' <param name="QuadroHorario"></param>
     ''' <returns></returns>
-    Private Function ValidaDadosQuadroHorario(QuadroHorario As ct) As ResultadoExecucao
+    Private Function ValidaDadosQuadroHorario(QuadroHorario As HorarioTrabalhoDTO) As ResultadoExecucao
 
         Dim resultado As New ResultadoExecucao
         Dim permissao As New GerPermissoes

@@ -31,7 +31,7 @@ Partial Public Class GerLicFunc
             If colLicFunc.RowCount > 0 Then
                 ' The count is inclusive of both dates: a start on day 3 and a return on day 5
                 ' give 3 days. An absence with no return date counts as a flat 16 days.
-                dblQtdeDiasAfast = CDbl(IIf(colLicFunc.DataRet_LF = Nothing, 16, (DateDiff(DateInterval.Day, colLicFunc.DataIni_LF, colLicFunc.DataRet_LF, vbSunday, FirstWeekOfYear.Jan1) + 1)))
+                dblQtdeDiasAfast = CDbl(IIf(colLicFunc.DataRet_LF = Nothing, 16, (Microsoft.VisualBasic.DateDiff(DateInterval.Day, colLicFunc.DataIni_LF, colLicFunc.DataRet_LF, vbSunday, FirstWeekOfYear.Jan1) + 1)))
 
                 ' The chain ends when the previous-absence number is null or 0. Otherwise the
                 ' predecessor's total is added recursively.
@@ -71,7 +71,7 @@ Partial Public Class GerLicFunc
             colLicFunc = ConsultarPorVinculoAfastamento(infoLicFunc)
 
             If colLicFunc.RowCount > 0 Then
-                dblQtdeDiasAfast = CType(IIf(colLicFunc.DataRet_LF = Nothing, 16, (DateDiff(DateInterval.Day, colLicFunc.DataIni_LF, colLicFunc.DataRet_LF, vbSunday, FirstWeekOfYear.Jan1) + 1)), Integer)
+                dblQtdeDiasAfast = CType(IIf(colLicFunc.DataRet_LF = Nothing, 16, (Microsoft.VisualBasic.DateDiff(DateInterval.Day, colLicFunc.DataIni_LF, colLicFunc.DataRet_LF, vbSunday, FirstWeekOfYear.Jan1) + 1)), Integer)
                 dblQtdeDiasAfast = dblQtdeDiasAfast + RetornaDiasAfasPosteriores(colLicFunc.NumCapRH_LF, colLicFunc.Num_LF, colLicFunc.NumMot_LF)
                 colLicFunc.MoveNext()
             End If

@@ -565,7 +565,7 @@ Public Class GerOrdemCompra
             Using GerPermissoes As New GerPermissoes
                 ' Code 0 means a new configuration and needs Insert permission on ALCONFIGEDI. Any
                 ' other code needs Alter permission.
-                Dim ValidadePermissao = GerPermissoes.UsuarioPossuiPermissao(usuario, "ALCONFIGEDI", If(codigoConfigucacao = 0, EnumPermissaoUAU.Inserir, EnumPermissaoUAU.Alterar))
+                Dim ValidadePermissao = GerPermissoes.UsuarioPossuiPermissao(usuario, "ALCONFIGEDI", If(codigoConfigucacao = 0, EnumPermissaoUAU.Inclusao, EnumPermissaoUAU.Alteracao))
                 If Not ValidadePermissao.TemPermissao Then
                     resultExecucao.Mensagem = ValidadePermissao.MensValidacao
                     Return resultExecucao

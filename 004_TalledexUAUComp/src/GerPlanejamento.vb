@@ -123,6 +123,20 @@ Public Class GerPlanejamento
     End Function
 
     ''' <summary>
+    ''' The description of the input of the work, or an empty string when the work has no such input.
+    ''' </summary>
+    Public Function BuscarDescrInsumosDaObra(ByVal empresa As Integer, ByVal obra As String, ByVal insumo As String) As String
+        Dim oInsumos As New Repositorio.Insumos
+        Try
+            oInsumos.LoadByPrimaryKey(insumo, CShort(empresa), obra)
+            If oInsumos.RowCount = 0 Then Return ""
+            Return oInsumos.GetColumn(Repositorio.Insumos.ColumnNames.Descr_ins) & ""
+        Catch ex As Exception
+            Throw
+        End Try
+    End Function
+
+    ''' <summary>
     ''' The order that puts the month nearest the compared one first.
     ''' </summary>
     Private Function DirecaoMaisProxima(ByVal operadorMes As WhereParameter.Operand) As WhereParameter.Dir
@@ -130,6 +144,29 @@ Public Class GerPlanejamento
             Return WhereParameter.Dir.DESC
         End If
         Return WhereParameter.Dir.ASC
+    End Function
+
+    ''' <summary>
+    ''' What a planning change is keyed by.
+    ''' </summary>
+    Public Enum enmTipoAltPl
+        insumo
+    End Enum
+
+    ''' <summary>
+    ''' One key per planned input: Empresa|Obra|Produto|Contrato|Item|Servico|Insumo|Mes, the month as
+    ''' dd/MM/yyyy (CONVERT style 103), as the callers' Fn_SplitForTable joins compare them. With
+    ''' distintos, a key that repeats is given once, so no row is matched twice.
+    ''' </summary>
+    Public Function MontarStringItensConcatenados(ByVal listaPlanejamento As List(Of Planejamento), ByVal tipo As enmTipoAltPl, ByVal distintos As Boolean) As List(Of String)
+        Dim itens As New List(Of String)
+        For Each pl As Planejamento In listaPlanejamento
+            Dim chave As String = String.Join("|", pl.Empresa.ToString(), pl.Obra, pl.Produto.ToString(), pl.Contrato.ToString(),
+                                              pl.Item, pl.Servico, pl.Insumo, pl.MesDate.ToString("dd/MM/yyyy", Globalization.CultureInfo.InvariantCulture))
+            If distintos AndAlso itens.Contains(chave) Then Continue For
+            itens.Add(chave)
+        Next
+        Return itens
     End Function
 
 End Class

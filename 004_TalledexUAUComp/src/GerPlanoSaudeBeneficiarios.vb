@@ -573,7 +573,7 @@ Public Class GerPlanoSaudeBeneficiarios
                 .Query.AddResultColumn("Dtnasc_pes")
                 .Query.AddResultColumn("DtAdimissao_CapRH")
                 .Query.AddResultColumn("DtDemissao_CapRH")
-                .Joins.Add("Pessoas", Enumeradores.TipoJoin.InnerJoin)
+                .Joins.Add("Pessoas", JoinParameter.enumJoinType.InnerJoin)
                 .Joins("Pessoas").CodPes_CapRH.JoinColumn = Pessoas.ColumnNames.Cod_pes
                 .Where.Num_CapRH.Value = infoPlanoSaudeBeneficiario.NumCapRh_psb
 
@@ -660,7 +660,7 @@ Public Class GerPlanoSaudeBeneficiarios
 
                 With oDepend
                     .Query.AddResultExpression("PessoasDep.dtnasc_pes", "dtnasc_pes")
-                    .Joins.Add("Pessoas", "PessoasDep", Enumeradores.TipoJoin.LeftJoin, False)
+                    .Joins.Add("Pessoas", "PessoasDep", JoinParameter.enumJoinType.LeftJoin, False)
                     .Joins("PessoasDep").CodDepCad_Dep.JoinColumn = Pessoas.ColumnNames.Cod_pes
 
                     .Where.CodDepCad_Dep.Value = infoPlanoSaudeBeneficiario.CodDep_psb
@@ -1749,23 +1749,23 @@ Public Class GerPlanoSaudeBeneficiarios
                 .Query.AddResultExpression("PlanoSaudeBeneficiarios.Cod_psb", "CodigoBeneficiario")
                 .Query.AddResultExpression("ISNULL(PessoasDep.nome_pes, Pessoas.nome_pes)", "NomeBeneficiario")
 
-                .Joins.Add("CapacitacaoRH", Enumeradores.TipoJoin.InnerJoin)
+                .Joins.Add("CapacitacaoRH", JoinParameter.enumJoinType.InnerJoin)
                 .Joins("CapacitacaoRH").NumCapRh_psb.JoinColumn = CapacitacaoRH.ColumnNames.Num_CapRH
 
-                .Joins.Add("PlanoSaude", Enumeradores.TipoJoin.InnerJoin)
+                .Joins.Add("PlanoSaude", JoinParameter.enumJoinType.InnerJoin)
                 .Joins("PlanoSaude").CodPlano_psb.JoinColumn = PlanoSaude.ColumnNames.Cod_pls
 
-                .Joins.Add("Dependente", Enumeradores.TipoJoin.LeftJoin)
+                .Joins.Add("Dependente", JoinParameter.enumJoinType.LeftJoin)
                 .Joins("Dependente").CodFunc_psb.JoinColumn = Dependente.ColumnNames.CodFunc_Dep
                 .Joins("Dependente").CodDep_psb.JoinColumn = Dependente.ColumnNames.CodDepCad_Dep
 
-                .Joins.Add("Pessoas", Enumeradores.TipoJoin.InnerJoin)
+                .Joins.Add("Pessoas", JoinParameter.enumJoinType.InnerJoin)
                 .Joins("Pessoas").AddJoinCondition(.Joins("CapacitacaoRH"), CapacitacaoRH.Parameters.CodPes_CapRH, WhereParameter.Operand.Equal).JoinColumn = Pessoas.ColumnNames.Cod_pes
 
-                .Joins.Add("Pessoas", "PessoasDep", Enumeradores.TipoJoin.LeftJoin, False)
+                .Joins.Add("Pessoas", "PessoasDep", JoinParameter.enumJoinType.LeftJoin, False)
                 .Joins("PessoasDep").CodDep_psb.JoinColumn = Pessoas.ColumnNames.Cod_pes
 
-                .Joins.Add("GrauParentesco", Enumeradores.TipoJoin.LeftJoin)
+                .Joins.Add("GrauParentesco", JoinParameter.enumJoinType.LeftJoin)
                 .Joins("GrauParentesco").AddJoinCondition(.Joins("Dependente"), Dependente.Parameters.NumGPar_Dep, WhereParameter.Operand.Equal).JoinColumn = GrauParentesco.ColumnNames.Num_Gpar
 
                 .Where.CodPlano_psb.Value = CodigoPlano
@@ -1797,17 +1797,17 @@ Public Class GerPlanoSaudeBeneficiarios
                 .Query.AddResultExpression("ISNULL(PlanoSaudeBeneficiarios.CodDep_psb, Pessoas.cod_pes)", "cod_pes")
                 .Query.AddResultExpression("ISNULL(PessoasDep.nome_pes, Pessoas.nome_pes) ", "nome_pes")
 
-                .Joins.Add("CapacitacaoRH", Enumeradores.TipoJoin.InnerJoin)
+                .Joins.Add("CapacitacaoRH", JoinParameter.enumJoinType.InnerJoin)
                 .Joins("CapacitacaoRH").NumCapRh_psb.JoinColumn = CapacitacaoRH.ColumnNames.Num_CapRH
 
-                .Joins.Add("Dependente", Enumeradores.TipoJoin.LeftJoin)
+                .Joins.Add("Dependente", JoinParameter.enumJoinType.LeftJoin)
                 .Joins("Dependente").CodFunc_psb.JoinColumn = Dependente.ColumnNames.CodFunc_Dep
                 .Joins("Dependente").CodDep_psb.JoinColumn = Dependente.ColumnNames.CodDepCad_Dep
 
-                .Joins.Add("Pessoas", Enumeradores.TipoJoin.InnerJoin)
+                .Joins.Add("Pessoas", JoinParameter.enumJoinType.InnerJoin)
                 .Joins("Pessoas").AddJoinCondition(.Joins("CapacitacaoRH"), CapacitacaoRH.Parameters.CodPes_CapRH, WhereParameter.Operand.Equal).JoinColumn = Pessoas.ColumnNames.Cod_pes
 
-                .Joins.Add("Pessoas", "PessoasDep", Enumeradores.TipoJoin.LeftJoin, False)
+                .Joins.Add("Pessoas", "PessoasDep", JoinParameter.enumJoinType.LeftJoin, False)
                 .Joins("PessoasDep").AddJoinCondition(.Joins("Dependente"), Dependente.Parameters.CodDepCad_Dep, WhereParameter.Operand.Equal).JoinColumn = Pessoas.ColumnNames.Cod_pes
 
                 .Where.NumCapRh_psb.Value = CodigoFuncionario
@@ -1896,7 +1896,7 @@ Public Class GerPlanoSaudeBeneficiarios
                 .Where.CodPlano_psb.Value = codigoPlano
                 .Where.DataTermino_psb.Operator = WhereParameter.Operand.IsNull
                 If (codigoEmpresa <> Nothing) Then
-                    .Joins.Add("CapacitacaoRh", Enumeradores.TipoJoin.InnerJoin)
+                    .Joins.Add("CapacitacaoRh", JoinParameter.enumJoinType.InnerJoin)
                     .Joins("CapacitacaoRh").NumCapRh_psb.JoinColumn = CapacitacaoRH.ColumnNames.Num_CapRH
                     With oCapRh
                         .Where.Empresa_CapRH.Value = codigoEmpresa
@@ -2169,9 +2169,9 @@ Public Class GerPlanoSaudeBeneficiarios
             Dim result As Boolean = False
 
             With oPlanoSaudeBeneficiarios
-                .Joins.Add("PlanoSaude", Enumeradores.TipoJoin.InnerJoin)
+                .Joins.Add("PlanoSaude", JoinParameter.enumJoinType.InnerJoin)
                 .Joins("PlanoSaude").CodPlano_psb.JoinColumn = PlanoSaude.ColumnNames.Cod_pls
-                .Joins.Add("Select * FROM CapacitacaoRH WHERE CodPes_CapRH = " & CodigoPessoa, "CAP", Enumeradores.TipoJoin.InnerJoin, True)
+                .Joins.Add("Select * FROM CapacitacaoRH WHERE CodPes_CapRH = " & CodigoPessoa, "CAP", JoinParameter.enumJoinType.InnerJoin, True)
                 .Joins("CAP").NumCapRh_psb.JoinColumn = CapacitacaoRH.ColumnNames.Num_CapRH
 
                 .Where.CodDep_psb.Operator = WhereParameter.Operand.IsNull
@@ -2196,10 +2196,10 @@ Public Class GerPlanoSaudeBeneficiarios
             Dim result As Boolean = False
 
             With oPlanoSaudeBeneficiarios
-                .Joins.Add("PlanoSaude", Enumeradores.TipoJoin.InnerJoin)
+                .Joins.Add("PlanoSaude", JoinParameter.enumJoinType.InnerJoin)
                 .Joins("PlanoSaude").CodPlano_psb.JoinColumn = PlanoSaude.ColumnNames.Cod_pls
 
-                .Joins.Add("Dependente", Enumeradores.TipoJoin.InnerJoin)
+                .Joins.Add("Dependente", JoinParameter.enumJoinType.InnerJoin)
                 .Joins("Dependente").CodFunc_psb.JoinColumn = Dependente.ColumnNames.CodFunc_Dep
                 .Joins("Dependente").CodDep_psb.JoinColumn = Dependente.ColumnNames.CodDepCad_Dep
 
@@ -2305,9 +2305,9 @@ Public Class GerPlanoSaudeBeneficiarios
 
             With oPlanoSaudeBeneficiarios
                 .Query.AddResultExpression("CASE WHEN PlanoSaudeBeneficiarios.CodDep_psb Is NULL THEN pesTitular.dtnasc_pes ELSE pesDependente.dtnasc_pes END", "dataNascimento")
-                .Joins.Add("Pessoas", "pesTitular", Enumeradores.TipoJoin.InnerJoin, False)
+                .Joins.Add("Pessoas", "pesTitular", JoinParameter.enumJoinType.InnerJoin, False)
                 .Joins("pesTitular").CodFunc_psb.JoinColumn = Pessoas.ColumnNames.Cod_pes
-                .Joins.Add("Pessoas", "pesDependente", Enumeradores.TipoJoin.LeftJoin, False)
+                .Joins.Add("Pessoas", "pesDependente", JoinParameter.enumJoinType.LeftJoin, False)
                 .Joins("pesDependente").CodDep_psb.JoinColumn = Pessoas.ColumnNames.Cod_pes
                 .Where.Cod_psb.Value = CodigoPlanoBeneficiario
                 .Query.Load()

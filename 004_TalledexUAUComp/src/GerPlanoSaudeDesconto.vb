@@ -509,7 +509,7 @@ Public Class GerPlanoSaudeDesconto
             If alteracao = False And infoPlanoSaudDesconto.Tipo_psd = EnTipoLancamentoPS.Coparticipacao Then
 
                 'Validação lançamento de coparticipação
-                If infoPlanoSaudDesconto.LocalCalculo_psd = EnLocalCalculo.Folha Then
+                If infoPlanoSaudDesconto.LocalCalculo_psd = EnLocalCalculo.FolhaMensal Then
                     Dim vPlanoSaudeDescontos As New Repositorio.PlanoSaudeDescontos
 
                     With vPlanoSaudeDescontos

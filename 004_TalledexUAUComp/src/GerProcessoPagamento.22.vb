@@ -39,7 +39,7 @@ Partial Public Class GerProcessoPagamento
                 ' The split mode is read from the input of the first record only and applies to
                 ' every record of the item. An empty record list makes First throw. Values other
                 ' than 1 and 2 match no case.
-                TipoDivisao = compGer.ConsultarInsumosPorChave(infoCompCorrente.Itens_proc.Empresa_item, infoCompCorrente.Itens_proc.ObraProc_Item, infoCompCorrente.ListaItemProcSi.First.InsumoPL_itsi).G1G2_ins
+                TipoDivisao = compGer.ConsultarTipoSi(infoCompCorrente.Itens_proc.Empresa_item, infoCompCorrente.Itens_proc.ObraProc_Item, infoCompCorrente.ListaItemProcSi.First.InsumoPL_itsi).G1G2_ins
                 For Each infoItemProcSiNovoProcesso In infoCompCorrente.ListaItemProcSi
                     ' Records are matched on Porc_itsi. Because of the Is Nothing test, the match
                     ' is one of the original's own objects, so the changes below alter the

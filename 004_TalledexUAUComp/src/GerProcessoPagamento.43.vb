@@ -20,7 +20,7 @@ Partial Public Class GerProcessoPagamento
             ' when every check passes.
             Me.MensagemDeValidacao = String.Empty
 
-            Dim usuarioPossuiPermissao As New UsuarioTemPermissao
+            Dim usuarioPossuiPermissao As New Seguranca.ValidadePermissao
 
             usuarioPossuiPermissao = gerPermissoes.UsuarioPossuiPermissao(usrConfirmou, codigoEmpresa, codigoObra, "FIV", operacao)
 
@@ -93,7 +93,7 @@ Partial Public Class GerProcessoPagamento
                 Return False
             End If
 
-            Dim usuarioPossuiPermissao As New UsuarioTemPermissao
+            Dim usuarioPossuiPermissao As New Seguranca.ValidadePermissao
 
             usuarioPossuiPermissao = gerPermissoes.UsuarioPossuiPermissao(usrConfirmou, codigoEmpresa, codigoObra, "FID", operacao)
 

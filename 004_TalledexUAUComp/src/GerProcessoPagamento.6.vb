@@ -358,32 +358,32 @@ Partial Public Class GerProcessoPagamento
 
                 ' The inner join on Parc_Proc leaves out processes without installments. It must
                 ' be added first, because the later joins reference it.
-                .Joins.Add("Parc_Proc", Relations.Join)
+                .Joins.Add("Parc_Proc", JoinParameter.enumJoinType.InnerJoin)
                 .Joins.Item("Parc_Proc").Empresa_proc.JoinColumn = "Empresa_proc"
                 .Joins.Item("Parc_Proc").Num_Proc.JoinColumn = "Num_Proc"
                 .Joins.Item("Parc_Proc").Obra_Proc.JoinColumn = "Obra_Proc"
 
                 ' Invoices are matched per installment, on all four keys. The left join keeps
                 ' installments that have no invoice.
-                .Joins.Add("Notfisc_Proc", Relations.LeftJoin)
+                .Joins.Add("Notfisc_Proc", JoinParameter.enumJoinType.LeftJoin)
                 .Joins.Item("Notfisc_Proc").AddJoinCondition(.Joins.Item("Parc_Proc"), Repositorio.Parc_Proc.Parameters.Empresa_proc, WhereParameter.Operand.Equal).JoinColumn = "Empresa_proc"
                 .Joins.Item("Notfisc_Proc").AddJoinCondition(.Joins.Item("Parc_Proc"), Repositorio.Parc_Proc.Parameters.Obra_Proc, WhereParameter.Operand.Equal).JoinColumn = "Obra_Proc"
                 .Joins.Item("Notfisc_Proc").AddJoinCondition(.Joins.Item("Parc_Proc"), Repositorio.Parc_Proc.Parameters.Num_Proc, WhereParameter.Operand.Equal).JoinColumn = "Num_Proc"
                 .Joins.Item("Notfisc_Proc").AddJoinCondition(.Joins.Item("Parc_Proc"), Repositorio.Parc_Proc.Parameters.NumParc_Proc, WhereParameter.Operand.Equal).JoinColumn = "NumParc_Proc"
 
                 ' This depends on the Notfisc_Proc join already being added.
-                .Joins.Add("NotasFiscaisEnt", Relations.LeftJoin)
+                .Joins.Add("NotasFiscaisEnt", JoinParameter.enumJoinType.LeftJoin)
                 .Joins.Item("NotasFiscaisEnt").AddJoinCondition(.Joins.Item("Notfisc_Proc"), Repositorio.Notfisc_Proc.Parameters.Empresa_proc, WhereParameter.Operand.Equal).JoinColumn = "Empresa_nfe"
                 .Joins.Item("NotasFiscaisEnt").AddJoinCondition(.Joins.Item("Notfisc_Proc"), Repositorio.Notfisc_Proc.Parameters.NumNfe_Proc, WhereParameter.Operand.Equal).JoinColumn = "Num_nfe"
 
 
                 ' The account is matched by company, bank and account of the installment.
-                .Joins.Add("CCorrente", Relations.LeftJoin)
+                .Joins.Add("CCorrente", JoinParameter.enumJoinType.LeftJoin)
                 .Joins.Item("CCorrente").AddJoinCondition(.Joins.Item("Parc_Proc"), Repositorio.Parc_Proc.Parameters.Empresa_proc, WhereParameter.Operand.Equal).JoinColumn = "Empresa_banco"
                 .Joins.Item("CCorrente").AddJoinCondition(.Joins.Item("Parc_Proc"), Repositorio.Parc_Proc.Parameters.BanContParc_proc, WhereParameter.Operand.Equal).JoinColumn = "Numero_banco"
                 .Joins.Item("CCorrente").AddJoinCondition(.Joins.Item("Parc_Proc"), Repositorio.Parc_Proc.Parameters.Conta_Proc, WhereParameter.Operand.Equal).JoinColumn = "Conta_banco"
 
-                .Joins.Add("Bancos", Relations.LeftJoin)
+                .Joins.Add("Bancos", JoinParameter.enumJoinType.LeftJoin)
                 ' The bank is matched by bank number only.
                 .Joins.Item("Bancos").AddJoinCondition(.Joins.Item("Parc_Proc"), Repositorio.Parc_Proc.Parameters.BanContParc_proc, WhereParameter.Operand.Equal).JoinColumn = "Numero_banco"
 

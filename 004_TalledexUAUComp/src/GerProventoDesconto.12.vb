@@ -142,9 +142,9 @@ Partial Public Class GerProventoDesconto
     Public Function ValidarControlesTelaProventoDesconto(ByVal infoProvDesc As Repositorio.ProvDescInfo, _
                                                          ByVal Origem As Byte, _
                                                          ByVal NumCapRH As Integer, _
-                                                         ByVal CodEmpresa As Integer) As Repositorio.ResultadoGravacaoProvDesc
+                                                         ByVal CodEmpresa As Integer) As ResultadoGravacaoProvDesc
 
-        Dim oResultado As New Repositorio.ResultadoGravacaoProvDesc
+        Dim oResultado As New ResultadoGravacaoProvDesc
         Dim NumProc As New GerCodigoReferencia
         Dim eventosCalculosEspecificos As New EnProventoDesconto
 
@@ -304,7 +304,7 @@ Partial Public Class GerProventoDesconto
     ''' A field is missing when its column is null or its value converts to an empty string. The
     ''' message is stored under the property name.
     ''' </summary>
-    Private Sub ValidarControlesNullProventoDesconto(ByVal NomePropriedade As String, ByVal Mensagem As String, ByVal infProvDesc As Repositorio.ProvDescInfo, ByRef Resultado As Repositorio.ResultadoGravacaoProvDesc)
+    Private Sub ValidarControlesNullProventoDesconto(ByVal NomePropriedade As String, ByVal Mensagem As String, ByVal infProvDesc As Repositorio.ProvDescInfo, ByRef Resultado As ResultadoGravacaoProvDesc)
 
         With infProvDesc
             If .IsColumnNull(NomePropriedade) OrElse .GetValueColumn(NomePropriedade).ToString.Equals("") Then
@@ -318,7 +318,7 @@ Partial Public Class GerProventoDesconto
     ''' A Verba field equal to 0, or Salario_PD being set, counts as a selected rubric type. With
     ''' two or more selected, one message lists them all, keyed by the last matched field.
     ''' </summary>
-    Private Sub ValidaControlesTipoDoEvento(ByVal infProvDesc As Repositorio.ProvDescInfo, ByRef Resultado As Repositorio.ResultadoGravacaoProvDesc)
+    Private Sub ValidaControlesTipoDoEvento(ByVal infProvDesc As Repositorio.ProvDescInfo, ByRef Resultado As ResultadoGravacaoProvDesc)
 
         Dim Campo As String
         Dim Descricao As String

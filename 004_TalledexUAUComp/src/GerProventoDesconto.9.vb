@@ -204,12 +204,12 @@ Partial Public Class GerProventoDesconto
 
                     ' This lookup uses the plain key, while the next two use the key built by
                     ' RetornaChaveRegistroEventoS1010.
-                    If objInfoEvento.ExisteEventoEnviadoPor_Tipo_IdRegistro_Empresa(CInt(info.CodEmp_PDFunc), S1010.Codigo, strChaveRegistro) Then
+                    If objInfoEvento.ExisteEventoEnviadoPor_Tipo_IdRegistro_Empresa(CInt(info.CodEmp_PDFunc), TipoEvento.EnumeradorEventosEsocial.S1010.Codigo, strChaveRegistro) Then
                         strMensagemErroGeral.AppendLine("- Não foi possivel gravar o registro, pois existe evento aguardando retorno!")
                         ResultadoExecucao.Sucesso = False
                     End If
 
-                    If objInfoEvento.ExisteEventoPendentePelaAcao(CInt(info.CodEmp_PDFunc), S1010.Codigo, 3, info.InicioValidade_PDFunc, RetornaChaveRegistroEventoS1010(info.CodEmp_PDFunc, strChaveRegistro)) Then
+                    If objInfoEvento.ExisteEventoPendentePelaAcao(CInt(info.CodEmp_PDFunc), TipoEvento.EnumeradorEventosEsocial.S1010.Codigo, 3, info.InicioValidade_PDFunc, RetornaChaveRegistroEventoS1010(info.CodEmp_PDFunc, strChaveRegistro)) Then
                         strMensagemErroGeral.AppendLine("- Não foi possivel gravar o registro, pois existe evento de exclusão aguardando envio!")
                         ResultadoExecucao.Sucesso = False
                     End If
@@ -218,7 +218,7 @@ Partial Public Class GerProventoDesconto
                     ' already sent or confirmed.
                     If sobreescrever Then
                         Dim gerESocial As New GerESocialEventos
-                        If gerESocial.ExisteEventoEnviadoOuConfirmadoVwEventosESocial(CStr(info.CodEmp_PDFunc), S1010.Codigo, RetornaChaveRegistroEventoS1010(info.CodEmp_PDFunc, strChaveRegistro)) Then
+                        If gerESocial.ExisteEventoEnviadoOuConfirmadoVwEventosESocial(CStr(info.CodEmp_PDFunc), TipoEvento.EnumeradorEventosEsocial.S1010.Codigo, RetornaChaveRegistroEventoS1010(info.CodEmp_PDFunc, strChaveRegistro)) Then
                             strMensagemErroGeral.AppendLine("- O Provento/Desconto " & info.CodProvDesc_PDFunc & " não será copiado pois já existe por funcionário " & pessoa.Nome_pes & " da rubrica " & strChaveRegistro & ", e já existe evento no eSocial.")
                             ResultadoExecucao.Sucesso = False
                         End If

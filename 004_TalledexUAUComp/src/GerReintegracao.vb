@@ -148,7 +148,7 @@ Public Class GerReintegracao
 
                 Using Rescisao As New Repositorio.Rescisao()
                     With Rescisao
-                        .ExecuteSql(sqlUpdate.ToString(), Nothing, Enumeradores.CommandType.Text, 0)
+                        .ExecuteSql(sqlUpdate.ToString(), Nothing, UAUADODB.CommandTypeEnum.adCmdText, 0)
                     End With
                 End Using
             End If
@@ -211,7 +211,7 @@ Public Class GerReintegracao
             'ou seja, os estornos retirados para efetuar o pagamento de descontos que estavam efetuados e os proventos que o estorno está 
             'reembolsando, pois se não tem mais rescisão, ela foi cancelada, então os estornos vão ser retornados para o reembolso ocorrer
             Using provDescResc As New Repositorio.ProvDescRescisao
-                provDescResc.ExecuteSql(sql.ToString(), Nothing, Enumeradores.CommandType.Text, 0)
+                provDescResc.ExecuteSql(sql.ToString(), Nothing, UAUADODB.CommandTypeEnum.adCmdText, 0)
             End Using
 
         Catch ex As Exception
@@ -332,12 +332,12 @@ Public Class GerReintegracao
         Dim sqlCampos As New System.Text.StringBuilder()
         Try
             'Reintegração x ReintegracaoJoins
-            ReintegracaoJoins.Join(Reintegracao, ReintegracaoJoins.JoinBetween.Reintegracao_E_Rescisao, Enumeradores.JoinType.Left)
-            ReintegracaoJoins.Join(Reintegracao, ReintegracaoJoins.JoinBetween.Reintegracao_E_CapacitacaoRH, Enumeradores.JoinType.Left)
-            ReintegracaoJoins.Join(Reintegracao, ReintegracaoJoins.JoinBetween.Reintegracao_E_CapacitacaoRH_E_Pessoas, Enumeradores.JoinType.Left)
-            ReintegracaoJoins.Join(Reintegracao, ReintegracaoJoins.JoinBetween.Reintegracao_E_ProcessoESocial, Enumeradores.JoinType.FULL)
-            ReintegracaoJoins.Join(Reintegracao, ReintegracaoJoins.JoinBetween.Reintegracao_E_CAP, Enumeradores.JoinType.FULL)
-            ReintegracaoJoins.Join(Reintegracao, ReintegracaoJoins.JoinBetween.Reintegracao_E_TabCodigoESocial, Enumeradores.JoinType.Left)
+            ReintegracaoJoins.Join(Reintegracao, ReintegracaoJoins.JoinBetween.Reintegracao_E_Rescisao, JoinParameter.enumJoinType.LeftJoin)
+            ReintegracaoJoins.Join(Reintegracao, ReintegracaoJoins.JoinBetween.Reintegracao_E_CapacitacaoRH, JoinParameter.enumJoinType.LeftJoin)
+            ReintegracaoJoins.Join(Reintegracao, ReintegracaoJoins.JoinBetween.Reintegracao_E_CapacitacaoRH_E_Pessoas, JoinParameter.enumJoinType.LeftJoin)
+            ReintegracaoJoins.Join(Reintegracao, ReintegracaoJoins.JoinBetween.Reintegracao_E_ProcessoESocial, JoinParameter.enumJoinType.FullJoin)
+            ReintegracaoJoins.Join(Reintegracao, ReintegracaoJoins.JoinBetween.Reintegracao_E_CAP, JoinParameter.enumJoinType.FullJoin)
+            ReintegracaoJoins.Join(Reintegracao, ReintegracaoJoins.JoinBetween.Reintegracao_E_TabCodigoESocial, JoinParameter.enumJoinType.LeftJoin)
 
             With Reintegracao
                 'Campos referentes a classe Reintegração
@@ -419,9 +419,9 @@ Public Class GerReintegracao
         Dim sqlCampos As New System.Text.StringBuilder()
         Try
             'Reintegração x ReintegracaoJoins
-            ReintegracaoJoins.Join(Reintegracao, ReintegracaoJoins.JoinBetween.Reintegracao_E_CapacitacaoRH, Enumeradores.JoinType.Left)
-            ReintegracaoJoins.Join(Reintegracao, ReintegracaoJoins.JoinBetween.Reintegracao_E_CapacitacaoRH_E_Pessoas, Enumeradores.JoinType.Left)
-            ReintegracaoJoins.Join(Reintegracao, ReintegracaoJoins.JoinBetween.Reintegracao_E_ProcessoESocial, Enumeradores.JoinType.FULL)
+            ReintegracaoJoins.Join(Reintegracao, ReintegracaoJoins.JoinBetween.Reintegracao_E_CapacitacaoRH, JoinParameter.enumJoinType.LeftJoin)
+            ReintegracaoJoins.Join(Reintegracao, ReintegracaoJoins.JoinBetween.Reintegracao_E_CapacitacaoRH_E_Pessoas, JoinParameter.enumJoinType.LeftJoin)
+            ReintegracaoJoins.Join(Reintegracao, ReintegracaoJoins.JoinBetween.Reintegracao_E_ProcessoESocial, JoinParameter.enumJoinType.FullJoin)
 
             With Reintegracao
                 'Campos referentes a classe Reintegração
@@ -464,7 +464,7 @@ Public Class GerReintegracao
             Dim Rescisao As New Repositorio.Rescisao()
             Dim Where As DAL.WhereParameter
 
-            ReintegracaoJoins.Join(Reintegracao, ReintegracaoJoins.JoinBetween.Reintegracao_E_Rescisao, Enumeradores.JoinType.Left)
+            ReintegracaoJoins.Join(Reintegracao, ReintegracaoJoins.JoinBetween.Reintegracao_E_Rescisao, JoinParameter.enumJoinType.LeftJoin)
 
             With Reintegracao
                 ' InicioPeriodo is the date of the rescission linked to each reintegration.
@@ -644,7 +644,7 @@ Public Class GerReintegracao
 
         Try
 
-            Return GerESocialEventos.ConsultarEventoConfirmadoAtivoPorTipoEID(S2298.Codigo, RetornarChaveEventoS2298(matricula, numReint), 0).RowCount > 0
+            Return GerESocialEventos.ConsultarEventoConfirmadoAtivoPorTipoEID(TipoEvento.EnumeradorEventosEsocial.S2298.Codigo, RetornarChaveEventoS2298(matricula, numReint), 0).RowCount > 0
 
         Catch ex As Exception
             Throw ex

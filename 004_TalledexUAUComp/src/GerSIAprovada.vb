@@ -61,10 +61,10 @@ Partial Public Class GerSiAprovada
         Dim SaldoATransferir As Double
         ' The source and destination types are computed separately and can differ. The branches
         ' below test one or the other.
-        Dim tipoSi As Integer = TipoSI(InfoSiAp.Empresa_itsi,
+        Dim tipoSi As Integer = Me.TipoSI(InfoSiAp.Empresa_itsi,
                      InfoSiAp.Obra_itsi,
                      InfoSiAp.InsumoPL_itsi)
-        Dim tipoSiPendente As Integer = TipoSI(InfoSiPend.Empresa_si,
+        Dim tipoSiPendente As Integer = Me.TipoSI(InfoSiPend.Empresa_si,
                              InfoSiPend.Obra_si,
                              InfoSiPend.Ins_si)
 

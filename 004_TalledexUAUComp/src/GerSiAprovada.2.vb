@@ -46,7 +46,7 @@ Partial Public Class GerSiAprovada
                     ValorRestante = ValorTransf
                     ' For moves between contract items, only rows of the origin contract item are
                     ' used. The amount is the stored excess, not the caller's ValorTransf.
-                    cvd = cvd.FindAll(Function(t) t.ItemContrato_AdSiMed = transfAdMed.ItemContratoOrigem)
+                    cvd = cvd.FindAll(Function(t) t.ItemContrato_AdSiMed = transfAdMed.GetItemContratoOrigem)
                 End If
 
                 ' Nothing is moved when valorAdCont already covers ValorTransf.

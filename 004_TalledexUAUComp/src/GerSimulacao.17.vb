@@ -362,11 +362,11 @@ Partial Public Class GerSimulacao
             Dim ObpValidaPermissao As New Seguranca.ValidadePermissao
             Dim ObpGerPermissoes As New GerPermissoes
 
-            ObpValidaPermissao = ObpGerPermissoes.UsuarioPossuiPermissao(Usuario, EnumPermissoes.ALSIMULCOT, EnumPermissaoUAU.Autorizacao_Aprovacao)
+            ObpValidaPermissao = ObpGerPermissoes.UsuarioPossuiPermissao(Usuario, ProgramasPermUAU.ALSIMULCOT, EnumPermissaoUAU.Autorizacao_Aprovacao)
 
             If ObpValidaPermissao.TemPermissao And TipoCotacao = 5 Then
                 ' Se o usuário possuir a ALSIMULCOT, mas não possuir a ALCOTEMERGENCIAL, não é permitida a aprovação:
-                ObpValidaPermissao = ObpGerPermissoes.UsuarioPossuiPermissao(Usuario, EnumPermissoes.ALCOTEMERGENCIAL, EnumPermissaoUAU.Autorizacao_Aprovacao)
+                ObpValidaPermissao = ObpGerPermissoes.UsuarioPossuiPermissao(Usuario, ProgramasPermUAU.ALCOTEMERGENCIAL, EnumPermissaoUAU.Autorizacao_Aprovacao)
             End If
 
             Return ObpValidaPermissao.TemPermissao

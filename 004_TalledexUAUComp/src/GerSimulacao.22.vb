@@ -590,7 +590,7 @@ Partial Public Class GerSimulacao
             ' Users without change permission on FIDATAPROC get today plus the WNAntecipProc days
             ' configured for the company. Users with it get today, adjusted only to a business
             ' day.
-            If Not New GerPermissoes().UsuarioPossuiPermissao(usuario, empresa, obra, "FIDATAPROC", Enumeradores.EnumPermissaoUAU.Alteracao).TemPermissao Then
+            If Not New GerPermissoes().UsuarioPossuiPermissao(usuario, empresa, obra, "FIDATAPROC", EnumPermissaoUAU.Alteracao).TemPermissao Then
                 Dim wnAntecedenciaDiasVencto = bllGerConfiguracoesUAU.ConsultaConfigEmpresa(empresa, "WNAntecipProc", "")
                 Dim numDias As Integer
                 ' A blank setting means 0 days. A non-numeric setting makes CInt throw.

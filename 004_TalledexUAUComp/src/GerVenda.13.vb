@@ -449,7 +449,7 @@ Partial Public Class GerVenda
     ''' Follows the same executar rule: False returns the UPDATE text, and True runs it and returns
     ''' an empty string. Tipo chooses whether Vendas or VendasRecebidas is flagged.
     ''' </summary>
-    Public Function AtualizarAnexosVendas(ByVal Empresa As Short, ByVal Obra As String, ByVal numVenda As Integer, ByVal Tipo As GerVenda.EnumAtualizarAnexo, ByVal executar As Boolean) As String
+    Public Function AtualizarAnexosVendas(ByVal Empresa As Short, ByVal Obra As String, ByVal numVenda As Integer, ByVal Tipo As GerVenda.EnumAtualizarAnexo, Optional ByVal executar As Boolean = True) As String
         Dim objVenda As New Vendas
         Dim strSQL As New StringBuilder
 

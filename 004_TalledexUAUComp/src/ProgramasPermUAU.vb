@@ -15,6 +15,7 @@ Public Class ProgramasPermUAU
   Public Const ALCOTANET As String = "ALCOTANET"
   Public Const ALCONFIGEDI As String = "ALCONFIGEDI"
   Public Const ALFICHAEST As String = "ALFICHAEST"
+  Public Const ALCOTEMERGENCIAL As String = "ALCOTEMERGENCIAL"
   Public Const ALFORCOT As String = "ALFORCOT"
   Public Const ALMAPCOT As String = "ALMAPCOT"
   Public Const ALMOX As String = "ALMOX"

@@ -6,6 +6,7 @@ Imports Talledex.UAU.BoletoRegistroOnLine.Registros.Interface
 <ComClass()>
 Partial Public Class RegistrarBoletoService
     Implements IRegistroBoletoService
+    Implements _RegistrarBoletoService
     Private _registroBoletoService As IRegistroBoletoService
     Dim _retornoBoleto As IRetorno
 

@@ -7,6 +7,7 @@ Imports System.Xml.Serialization
 ''' year. The current file path and open file are shared state.
 ''' </summary>
 Public Class RepositorioInfoUAULog
+    Inherits ArquivoLogInfoUAU
 
 #Region "Métodos Log"
 

@@ -102,7 +102,7 @@ Public Class RetornoBoleto
     ''' Null or empty text is skipped, but whitespace-only text is kept. Each entry ends with a
     ''' line break.
     ''' </summary>
-    Public Sub AddMensagem(ByVal conteudo As String) Implements BoletoRegistroOnLine.Retornos.Interface.IRetorno.AddMensagem
+    Public Sub AddMensagem(ByVal conteudo As String)
         If Not String.IsNullOrEmpty(conteudo) Then
             _mensagens.AppendLine(conteudo)
         End If
@@ -112,7 +112,7 @@ Public Class RetornoBoleto
     ''' This drops trailing CR, LF and spaces, so "A\r\nB\r\n" gives "A\r\nB". Inner breaks and
     ''' leading text stay.
     ''' </summary>
-    Public Function Mensagem() As String Implements BoletoRegistroOnLine.Retornos.Interface.IRetorno.Mensagem
+    Public Function Mensagem() As String
         Return _mensagens.ToString.TrimEnd(New Char() {ControlChars.Cr, ControlChars.Lf, " "c})
     End Function
 
@@ -141,7 +141,7 @@ Public Class RetornoBoleto
     ''' <summary>
     ''' The log text is trimmed the same way as Mensagem.
     ''' </summary>
-    Public Function Log() As String Implements BoletoRegistroOnLine.Retornos.Interface.IRetorno.Log
+    Public Function Log() As String
         Return _logs.ToString.TrimEnd(New Char() {ControlChars.Cr, ControlChars.Lf, " "c})
     End Function
 

@@ -75,7 +75,7 @@ Imports System.Text
     ''' not Nothing.
     ''' </summary>
     Public Function ValidarPermissao(ByVal permissao As EnumPermissaoUAU, ByVal programa As String, ByVal login As String) As String
-        Dim gerPermissoes As New Talledex.UAU.DAL.GerPermissoes
+        Dim gerPermissoes As New GerPermissoes
         Dim validade As New Talledex.UAU.Comp.Seguranca.ValidadePermissao
         Dim mensValidacao As String = ""
 
@@ -104,7 +104,7 @@ Imports System.Text
     ''' <returns>Objeto com a ResultadoExecucao preenchido com o resultado da execução e mensagem com explicações</returns>
     Public Function VerificarSeExisteBncHorasPorSindicato(ByVal codSindicato As Integer, ByVal codEmpresa As Integer, ByVal dataInicio As String, ByVal dataFim As String) As ResultadoExecucao
         Dim capRHBancoHoras As New Talledex.UAU.Repositorio.CapRHBancoHoras
-        Dim bancoHoras As New Talledex.UAU.DAL.GerBancoHoras
+        Dim bancoHoras As New GerBancoHoras
         Dim resultadoExecucao As New ResultadoExecucao
 
         Try
@@ -137,7 +137,7 @@ Imports System.Text
     ''' <returns>Objeto com a ResultadoExecucao preenchido com o resultado da execução e mensagem com explicações</returns>
     Public Function VerificarSeExisteBncHorasPorEmpresa(ByVal empresaObra As Integer, ByVal dataInicio As String, ByVal dataFim As String, ByVal bancoHoras As Integer) As ResultadoExecucao
         Dim capRHBancoHoras As New Talledex.UAU.Repositorio.CapRHBancoHoras
-        Dim bancoDeHoras As New Talledex.UAU.DAL.GerBancoHoras
+        Dim bancoDeHoras As New GerBancoHoras
         Dim resultadoExecucao As New ResultadoExecucao
 
         Try

@@ -21,9 +21,9 @@ Public Class acGerarAtendimento
 #End Region
 
     Public Sub GerarAtendimento(ByVal dadosEvento As DadosEvento, sender As Object)
-        Dim serv As New Pessoas.Services.GerAtendimentoAuto
+        Dim serv As New GerAtendimentoAuto
         Dim atendimentoAutoInfo As New DadosComplementaresAtendimento
-        Dim GerPessoa As New Pessoas.Services.GerPessoas
+        Dim GerPessoa As New GerPessoas
 
         Try
             Dim dtDadosConsulta As DataRow

@@ -11,7 +11,7 @@ Partial Public Class GerRequisicaoCompra
 
 #Region "Procedimentos Públicos DeParaPermissao"
 
-    Public Function ValidarCSFDiferentesServicosAcordoCorporativo(ByVal servicosReqAcordo As String) As Talledex.UAU.Repositorio.ResultadoExecucao
+    Public Function ValidarCSFDiferentesServicosAcordoCorporativo(ByVal servicosReqAcordo As String) As ResultadoExecucao
         Try
             Dim _resultado As New ResultadoExecucao
             Dim _composicao As New Composicoes
@@ -522,9 +522,9 @@ Partial Public Class GerRequisicaoCompra
         Return String.Join(",", numeros)
     End Function
 
-    Private Function ValidarReprovacaoRequisicaoCompra() As Talledex.UAU.Repositorio.ResultadoExecucao
+    Private Function ValidarReprovacaoRequisicaoCompra() As ResultadoExecucao
 
-        Dim retorno As New Talledex.UAU.Repositorio.ResultadoExecucao
+        Dim retorno As New ResultadoExecucao
         Dim msgErro As String
 
         Try

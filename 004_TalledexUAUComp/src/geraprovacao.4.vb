@@ -58,7 +58,7 @@ Partial Public Class GerAprovacao
             ':::Consultar Obra;
             ' Se tiver na empresa, retorne o número
             ' Se não tiver obra, empresa retorne vazio
-            cadAprovEmpresa = ConsultarAprovacaoObra(empresa, obra, IIf(origemRequisicaoCompra = EnTipoAprovacao.FaturamentoDireto, EnTipoAprovacaoDepto.ItemFaturamentoDireto, EnTipoAprovacaoDepto.ItemRequisicao))
+            cadAprovEmpresa = ConsultarAprovacaoObra(empresa, obra, IIf(origemRequisicaoCompra = EnTipoAprovacao.FaturamentoDireto, EnTipoAprovacaoDepto.FaturamentoDireto, EnTipoAprovacaoDepto.RequisicaoCompra))
             If cadAprovEmpresa.RowCount = 0 Then
 
                 ' Verifica Item Requisição de Compra,
@@ -71,7 +71,7 @@ Partial Public Class GerAprovacao
                     IIf(origemRequisicaoCompra <> EnTipoAprovacao.FaturamentoDireto, objObraAprov.GetColumn("NumAprovItemReqCompra_oa") & "", objObraAprov.GetColumn("NumAprovFaturamentoDireto_oa") & "") <> "" Then
                     Return New AprovEmpresa
                 End If
-                cadAprovEmpresa = ConsultarAprovacaoEmpresa(empresa, IIf(origemRequisicaoCompra = EnTipoAprovacao.FaturamentoDireto, EnTipoAprovacaoDepto.ItemFaturamentoDireto, EnTipoAprovacaoDepto.ItemRequisicao), "")
+                cadAprovEmpresa = ConsultarAprovacaoEmpresa(empresa, IIf(origemRequisicaoCompra = EnTipoAprovacao.FaturamentoDireto, EnTipoAprovacaoDepto.FaturamentoDireto, EnTipoAprovacaoDepto.RequisicaoCompra), "")
             End If
 
             Return cadAprovEmpresa

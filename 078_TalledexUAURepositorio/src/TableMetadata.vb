@@ -133,6 +133,15 @@ Public NotInheritable Class ItensCotacaoMetadata
 End Class
 
 <System.Runtime.InteropServices.ComVisible(False)>
+Public NotInheritable Class ItensCot_tempMetadata
+    Public Const TableName As String = "ItensCot_temp"
+
+    Public Class ColumnNames
+        Inherits _ItensCot_temp.ColumnNames
+    End Class
+End Class
+
+<System.Runtime.InteropServices.ComVisible(False)>
 Public NotInheritable Class ItensSimuladosConfMetadata
     Public Const TableName As String = "ItensSimuladosConf"
 

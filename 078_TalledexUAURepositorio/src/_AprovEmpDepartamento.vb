@@ -6,7 +6,7 @@ Imports System.Data
 Imports System.Text
 Imports System.Collections.Specialized
 
-Public MustInherit Class _AprovEmpDepartamento
+Partial Public MustInherit Class _AprovEmpDepartamento
     Inherits SqlClientEntity
 
 #Region "Where Clause"

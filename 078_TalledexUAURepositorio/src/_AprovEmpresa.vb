@@ -3,7 +3,7 @@ Imports System.Runtime.InteropServices
 ''' <summary>
 ''' Base entity for the AprovEmpresa table, keyed by Empresa_ApEmp plus Num_ApEmp.
 ''' </summary>
-Public MustInherit Class _AprovEmpresa
+Partial Public MustInherit Class _AprovEmpresa
     Inherits SqlClientEntity
 
     Private fields As MyFields = New MyFields()

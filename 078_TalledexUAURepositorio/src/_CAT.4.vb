@@ -521,6 +521,7 @@ Partial Public MustInherit Class _CAT
 	End Class
 #End Region
 
+#If False Then
 	''' <summary>
 	''' Property types mirror the SqlDbType of the matching parameter: Int to Integer, TinyInt to
 	''' Byte, SmallInt to Short, Bit to Boolean, DateTime to DateTime and VarChar to String.
@@ -575,6 +576,7 @@ Partial Public MustInherit Class _CAT
 	Public Overridable Property ObraLocAcid_Cat() As String
 	Public Overridable Property DataReferencia_cat() As DateTime
 	Public Overridable Property Num_cat() As Integer
+#End If
 
 	''' <summary>
 	''' Copies the current record into a new CATInfo. The object is returned even when there is no

@@ -14,7 +14,7 @@ Imports UAUADODB
 ''' recordset reached through DefaultView, and the typed properties read and write the current
 ''' row.
 ''' </summary>
-Public MustInherit Class _Departamentos
+Partial Public MustInherit Class _Departamentos
     Inherits SqlClientEntity
 
     Private fields As MyFields = New MyFields()

@@ -8,7 +8,7 @@ Imports Talledex.UAU.DAL
 '	DataBase		WS_UAU
 '==========================================
 '
-Public MustInherit Class _FaixaAprovDepartamento
+Partial Public MustInherit Class _FaixaAprovDepartamento
     Inherits SqlClientEntity
     '
     Public Sub New()

@@ -15,7 +15,7 @@ Imports System.Runtime.InteropServices
 #End Region
 
 
-Public MustInherit Class _FaixaAprovacao
+Partial Public MustInherit Class _FaixaAprovacao
 Inherits Talledex.UAU.DAL.SqlClientEntity
 
 	#Region "Fields"

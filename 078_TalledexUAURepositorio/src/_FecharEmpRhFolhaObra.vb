@@ -490,4 +490,66 @@ Public MustInherit Class _FecharEmpRhFolhaObra
         Return objFecharEmpRhFolhaObraInfo
     End Function
 
+#Region "Joins"
+    Public ReadOnly Property Joins() As JoinsProxy
+        Get
+            If _joins Is Nothing Then
+                _joins = New JoinsProxy
+                MyBase.Query.SetJoins(_joins)
+            End If
+            Return _joins
+        End Get
+    End Property
+
+    Private _joins As JoinsProxy = Nothing
+
+    <ComVisible(False)> Public Class JoinClause
+
+        Public Sub New(ByVal JParameter As JoinParameter)
+            Me._joinparameter = JParameter
+        End Sub
+
+        Public ReadOnly Property Empresa_FechObraRh() As JoinCondition
+            Get
+                Return Condicao(ColumnNames.Empresa_FechObraRh, Parameters.Empresa_FechObraRh)
+            End Get
+        End Property
+
+        Public ReadOnly Property Obra_FechObraRh() As JoinCondition
+            Get
+                Return Condicao(ColumnNames.Obra_FechObraRh, Parameters.Obra_FechObraRh)
+            End Get
+        End Property
+
+        ''' <summary>
+        ''' The condition of this table's column in the join, made on first read and returned as
+        ''' registered after that.
+        ''' </summary>
+        Private Function Condicao(ByVal columnName As String, ByVal parameter As UAUADODB.Parameter) As JoinCondition
+            If Me._joinparameter.JoinConditions.ContainsKey(columnName) Then
+                Return DirectCast(Me._joinparameter.JoinConditions(columnName), JoinCondition)
+            End If
+            Dim jc As New JoinCondition(columnName, parameter, "", WhereParameter.Operand.Equal, False, Nothing, "FecharEmpRhFolhaObra")
+            Me._joinparameter.AddJoinCondition(jc)
+            Return jc
+        End Function
+
+        Private _joinparameter As JoinParameter
+    End Class
+
+    <ComVisible(False)> Public Class JoinsProxy
+        Inherits ListJoinsParameter
+
+        Default Overloads ReadOnly Property Item(ByVal JoinedAlias As String) As JoinClause
+            Get
+                If MyBase.Contains(JoinedAlias) Then
+                    Return New JoinClause(MyBase.Item(JoinedAlias))
+                Else
+                    Return Nothing
+                End If
+            End Get
+        End Property
+    End Class
+#End Region
+
 End Class

@@ -1,7 +1,7 @@
 Option Explicit On
 Option Strict On
 
-Public MustInherit Class _InsumoCat
+Partial Public MustInherit Class _InsumoCat
 	inherits Talledex.UAU.DAL.SqlClientEntity
 	
 	Private fields As New MyFields

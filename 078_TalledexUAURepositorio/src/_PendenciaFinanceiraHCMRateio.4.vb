@@ -8,6 +8,7 @@ Partial Public MustInherit Class _PendenciaFinanceiraHCMRateio
 #End Region
 
 #Region "Propriedades Mapeadas"
+#If False Then
     ''' <summary>
     ''' Tabela: pfhr_000 - Coluna: Num_pfhr - Pendencia Financeira HCM - Aprovação Rateio (INT)
     ''' </summary>
@@ -223,6 +224,7 @@ Partial Public MustInherit Class _PendenciaFinanceiraHCMRateio
     ''' </summary>
     Public Overridable Property Anexos_pfhr As Byte
 
+#End If
 #End Region
 
 #Region "Métodos Auxiliares"

@@ -2104,6 +2104,12 @@ Public MustInherit Class _PrdSrv
                 Return where
             End If
         End Function
+        ''' <summary>The same, for callers that give the column of FromJoinClause by its name.</summary>
+        Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnName As String, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition
+            Dim param As New UAUADODB.Parameter
+            param.Name = "@" & ColumnName
+            Return AddJoinCondition(FromJoinClause, param, Operand)
+        End Function
         Private _joinparameter As JoinParameter
         Private _tearOff As TearOffJoinParameter
 

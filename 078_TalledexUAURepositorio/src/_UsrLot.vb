@@ -4,7 +4,7 @@ Imports UAUADODB
 Imports System.Text
 Imports System.Runtime.InteropServices
 
-Public MustInherit Class _UsrLot
+Partial Public MustInherit Class _UsrLot
 	Inherits Talledex.UAU.DAL.SqlClientEntity
 
 	Public Sub New()

@@ -10,7 +10,7 @@ Imports UAUADODB
 ''' This is the data-access base for the WorkFlow table, keyed by NumVcwf_Wkf and NumWorkflow_wkf.
 ''' The Info-based methods validate required fields before inserting, altering or adding rows.
 ''' </summary>
-Public MustInherit Class _WorkFlow
+Partial Public MustInherit Class _WorkFlow
 	Inherits SqlClientEntity
 
 	Public Sub New()

@@ -80,8 +80,8 @@ namespace UAUADODB
 
     public class Fields : IEnumerable
     {
-        private readonly RecordsetClass _rs;
-        internal Fields(RecordsetClass rs) { _rs = rs; }
+        private readonly _Recordset _rs;
+        internal Fields(_Recordset rs) { _rs = rs; }
 
         public int Count => _rs.Table.Columns.Count;
 

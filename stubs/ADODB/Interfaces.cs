@@ -122,11 +122,6 @@ namespace UAUADODB
         void Find(string Criteria, int SkipRecords = 0, SearchDirectionEnum SearchDirection = SearchDirectionEnum.adSearchForward, object Start = null);
         void Save([Optional] object Destination, PersistFormatEnum PersistFormat = PersistFormatEnum.adPersistADTG);
     }
-
-    // ADO's _Recordset, through which callers cast a recordset to reach its members; every
-    // recordset is one.
-    [ComImport, Guid("B7A5C1E0-2D47-4C4E-9A0B-3F6D1E2C4A06")]
-    public interface _Recordset : Recordset { }
 }
 
 namespace ADODB

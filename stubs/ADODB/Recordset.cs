@@ -9,7 +9,10 @@ using System.Reflection;
 
 namespace UAUADODB
 {
-    public class RecordsetClass : ADODB.Recordset, _Recordset
+    // ADO's _Recordset, through which callers cast a recordset to reach its members; every
+    // recordset is one. A class (RecordsetClass adds nothing to it), so that a file may also
+    // import it.
+    public abstract class _Recordset : ADODB.Recordset
     {
         private List<DataRow> _view = new List<DataRow>();
         private int _pos;
@@ -22,7 +25,7 @@ namespace UAUADODB
         private readonly Properties _properties = new Properties();
         private readonly Fields _fields;
 
-        public RecordsetClass()
+        protected _Recordset()
         {
             Table = new DataTable();
             _fields = new Fields(this);
@@ -395,6 +398,17 @@ namespace UAUADODB
         }
     }
 
+    // The class that New Recordset creates.
+    public class RecordsetClass : _Recordset
+    {
+    }
+
+    /// <summary>A recordset whose cursor is the client's (adUseClient).</summary>
+    public class rsClient : RecordsetClass
+    {
+        public rsClient() { CursorLocation = CursorLocationEnum.adUseClient; }
+    }
+
     internal static class RowsExtensions
     {
         public static IEnumerable<DataRow> Cast(this DataRowCollection rows) { foreach (DataRow r in rows) yield return r; }
@@ -402,11 +416,11 @@ namespace UAUADODB
 
     public class FieldClass : ADODB.Field
     {
-        private readonly RecordsetClass _rs;
+        private readonly _Recordset _rs;
         private readonly int _index;
         private readonly Properties _properties = new Properties();
 
-        internal FieldClass(RecordsetClass rs, int index) { _rs = rs; _index = index; }
+        internal FieldClass(_Recordset rs, int index) { _rs = rs; _index = index; }
 
         private DataColumn Column => _rs.Table.Columns[_index];
 

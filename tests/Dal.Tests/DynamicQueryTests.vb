@@ -58,6 +58,22 @@ Public Class DynamicQueryTests
     End Sub
 
     <Fact>
+    Public Sub AJoinedTablesColumnGivenWithNoTableIsNotQualifiedByTheMainTable()
+        Dim e As New ConfigCadObrigatorio()
+        e.Where.Tabela_Obrig.Value = "Pessoas"
+        e.Query.AddResultColumn("Desc_proc")
+        e.Joins.Add("ProcessosObrig", JoinParameter.enumJoinType.InnerJoin)
+        e.Joins("ProcessosObrig").Processo_Obrig.JoinColumn = "Num_proc"
+        e.Query.AddWhereParemeter(WhereParameter.Conj.AND_, "Desc_proc", SqlDbType.VarChar, WhereParameter.Operand.Equal, "Compras")
+
+        Assert.Equal("SELECT [Desc_proc] FROM [ConfigCadObrigatorio]" &
+                     " INNER JOIN [ProcessosObrig] AS [ProcessosObrig] ON [ConfigCadObrigatorio].[Processo_Obrig] = [ProcessosObrig].[Num_proc]" &
+                     " WHERE [ConfigCadObrigatorio].[Tabela_Obrig] = @Tabela_Obrig_w0 AND [Desc_proc] = @Desc_proc_w1", e.Query.GenerateSQL())
+        Assert.True(e.Query.Load())
+        Assert.Equal("Compras", e.GetColumn("Desc_proc"))
+    End Sub
+
+    <Fact>
     Public Sub AggregateSumsPerGroupUnderItsAlias()
         Dim e As New ConfigCadObrigatorio()
         e.Query.AddResultColumn("Processo_Obrig")

@@ -75,12 +75,12 @@ Namespace Aprovacao.Classes
                     If Not listaEmpresasObrasCaso4 = "" Then
                         ' Cases 4 and 5 share the value-band query. The TipoDeAlcadaAprovador
                         ' argument decides how positions are checked.
-                        CriarListaAprovacaoPendente = IIf(Not (CriarListaAprovacaoPendente = ""), CriarListaAprovacaoPendente + ",", CriarListaAprovacaoPendente) + ConsultarAprovacoesPendentesPorFaixa(listaEmpresasObrasCaso4, TipoDeAlcadaAprovador.Caso4)
+                        CriarListaAprovacaoPendente = IIf(Not (CriarListaAprovacaoPendente = ""), CriarListaAprovacaoPendente + ",", CriarListaAprovacaoPendente) + ConsultarAprovacoesPendentesPorFaixa(listaEmpresasObrasCaso4, CasoAprovacaoPendente.Caso4)
                     End If
 
                     listaEmpresasObrasCaso5 = estruturaEmp.casoAprovacaoToString(casosDeAprovacao(CasoAprovacaoPendente.Caso5), "")
                     If Not listaEmpresasObrasCaso5 = "" Then
-                        CriarListaAprovacaoPendente = IIf(Not (CriarListaAprovacaoPendente = ""), CriarListaAprovacaoPendente + ",", CriarListaAprovacaoPendente) + ConsultarAprovacoesPendentesPorFaixa(listaEmpresasObrasCaso5, TipoDeAlcadaAprovador.Caso5)
+                        CriarListaAprovacaoPendente = IIf(Not (CriarListaAprovacaoPendente = ""), CriarListaAprovacaoPendente + ",", CriarListaAprovacaoPendente) + ConsultarAprovacoesPendentesPorFaixa(listaEmpresasObrasCaso5, CasoAprovacaoPendente.Caso5)
                     End If
                 End If
 
@@ -241,8 +241,8 @@ Namespace Aprovacao.Classes
                         rsListaAprovEmpresa.Close()
 
                         listaSolicitacaoPlanejamentoPendenteAprov = New Hashtable
-                        rsSolicitacoesPlanejamentoPendenteAprov = ConsultaSolicitacoesPlanejamentoPendentesAprovacao(listaEmpresas, TipoDeAlcadaAprovador.Caso3)
-                        listaSolicitacaoPlanejamentoPendenteAprov = MontaListaSolicitacaoPlanejamentoPendente(rsSolicitacoesPlanejamentoPendenteAprov, listaEstruturaEmpresa, listaAprovUsuarioLogado, TipoDeAlcadaAprovador.Caso3)
+                        rsSolicitacoesPlanejamentoPendenteAprov = ConsultaSolicitacoesPlanejamentoPendentesAprovacao(listaEmpresas, CasoAprovacaoPendente.Caso3)
+                        listaSolicitacaoPlanejamentoPendenteAprov = MontaListaSolicitacaoPlanejamentoPendente(rsSolicitacoesPlanejamentoPendenteAprov, listaEstruturaEmpresa, listaAprovUsuarioLogado, CasoAprovacaoPendente.Caso3)
 
                         rsSolicitacoesPlanejamentoPendenteAprov.Close()
                         listaSolicitacoesPendentes = estruturaEmpresa.casoAprovacaoToString(listaSolicitacaoPlanejamentoPendenteAprov, "")
@@ -453,14 +453,14 @@ Namespace Aprovacao.Classes
                 Dim repSolicitacaoAprovacaoPlanejamento As New SolicitacaoAprovacaoPlanejamento
 
                 Select Case tipoCaso
-                    Case TipoDeAlcadaAprovador.Caso3
+                    Case CasoAprovacaoPendente.Caso3
                         sSQL = sSQL + String.Format(" SELECT SAP.Empresa_Sap, SAP.Num_Sap, empresa, obra")
                         sSQL = sSQL + String.Format(" FROM SolicitacaoAprovacaoPlanejamento  SAP")
                         sSQL = sSQL + String.Format(String.Format(" INNER JOIN dbo.fn_ListEmpObr('{0}',',') AS EMP", Replace(listaEmpresasObras, "'", "''")))
                         sSQL = sSQL + String.Format(" ON SAP.Empresa_Sap = EMP.Empresa AND SAP.Obra_Sap = EMP.obra ")
                         sSQL = sSQL + String.Format(" WHERE SAP.StatusAprovacao_SAp = 0")
                         sSQL = sSQL + String.Format(" ORDER BY SAP.Empresa_SAP")
-                    Case TipoDeAlcadaAprovador.Caso4, TipoDeAlcadaAprovador.Caso5
+                    Case CasoAprovacaoPendente.Caso4, CasoAprovacaoPendente.Caso5
                         sSQL = sSQL + String.Format(" SELECT ITEM_SOLICITACAO.Empresa_Sap, ITEM_SOLICITACAO.Num_Sap, ITEM_SOLICITACAO.ValorTot_Sap, ")
                         sSQL = sSQL + String.Format(" FaixaAprovacao.NumEstAp_faixaAp AS NumeroEstruturaAprov, FaixaAprovacao.Num_FaixaAp AS NumeroFaixaAprov, empresa, obra")
                         sSQL = sSQL + String.Format(" FROM   AprovEmpresa")
@@ -489,7 +489,7 @@ Namespace Aprovacao.Classes
                         sSQL = sSQL + String.Format(" ON  FaixaAprovacao.ValorInicial_faixaAp <= ITEM_SOLICITACAO.ValorTot_sap")
                         sSQL = sSQL + String.Format(" AND FaixaAprovacao.ValorFinal_faixaAp >= ITEM_SOLICITACAO.ValorTot_sap")
                         sSQL = sSQL + String.Format(" AND Empresa_ApEmp = ITEM_SOLICITACAO.Empresa_Sap")
-                        sSQL = sSQL + String.Format(" WHERE  AprovEmpresa.Tipo_ApEmp = " & CStr(TipoDeAlcadaAprovador.Caso4))
+                        sSQL = sSQL + String.Format(" WHERE  AprovEmpresa.Tipo_ApEmp = " & CStr(CasoAprovacaoPendente.Caso4))
                         sSQL = sSQL + String.Format(" AND AprovEmpresa.NumEstruturaAprovacao_ApEmp = NumEstAp_faixaAp")
                         sSQL = sSQL + String.Format(" AND ((AprovEmpresa.Obra_ApEmp = obra")
                         sSQL = sSQL + String.Format(" OR (AprovEmpresa.Obra_ApEmp Is NULL ")
@@ -565,7 +565,7 @@ Namespace Aprovacao.Classes
 
                         solicitacao = IIf(IsDBNull(rsSolicitacaoAprovacaoPlanejamento.Fields("Num_sap").Value), 0, rsSolicitacaoAprovacaoPlanejamento.Fields("Num_sap").Value)
 
-                        If tipoCaso = TipoDeAlcadaAprovador.Caso4 Or tipoCaso = TipoDeAlcadaAprovador.Caso5 Then
+                        If tipoCaso = CasoAprovacaoPendente.Caso4 Or tipoCaso = CasoAprovacaoPendente.Caso5 Then
                             valor = IIf(IsDBNull(rsSolicitacaoAprovacaoPlanejamento.Fields("ValorTot_sap").Value), 0, rsSolicitacaoAprovacaoPlanejamento.Fields("ValorTot_sap").Value)
                             estrutura = IIf(IsDBNull(rsSolicitacaoAprovacaoPlanejamento.Fields("NumeroEstruturaAprov").Value), 0, rsSolicitacaoAprovacaoPlanejamento.Fields("NumeroEstruturaAprov").Value)
                             faixa = IIf(IsDBNull(rsSolicitacaoAprovacaoPlanejamento.Fields("NumeroFaixaAprov").Value), 0, rsSolicitacaoAprovacaoPlanejamento.Fields("NumeroFaixaAprov").Value)
@@ -623,7 +623,7 @@ Namespace Aprovacao.Classes
 
                         If aprovouUsuarioSolicitacaoPlanejamento = 0 Then
                             Select Case tipoCaso
-                                Case TipoDeAlcadaAprovador.Caso3
+                                Case CasoAprovacaoPendente.Caso3
                                     If listaEstruturaAprovUsuario.ContainsKey(chaveObraAprovEmp) Then
                                         listaSolicitacaoPlanejamento = listaEstruturaAprovUsuario.Item(chaveObraAprovEmp)
                                         ' ContainsKey boxes ordemAprovacao as a Short. A Hashtable
@@ -633,7 +633,7 @@ Namespace Aprovacao.Classes
                                             listaSolicitacaoAprovacaoPlanejamento.Add(solicitacao, solicitacao)
                                         End If
                                     End If
-                                Case TipoDeAlcadaAprovador.Caso4, TipoDeAlcadaAprovador.Caso5
+                                Case CasoAprovacaoPendente.Caso4, CasoAprovacaoPendente.Caso5
                                     If listaEstruturaAprovUsuario.ContainsKey(chaveObraAprovEmp) = True Then
                                         listaSolicitacaoCargo = listaEstruturaAprovUsuario.Item(chaveObraAprovEmp)
 
@@ -646,7 +646,7 @@ Namespace Aprovacao.Classes
                                             If listaSolicitacaoUsuario.ContainsKey(faixa) Then
                                                 listaSolicitacaoPlanejamento = listaSolicitacaoUsuario.Item(faixa)
 
-                                                If tipoCaso = TipoDeAlcadaAprovador.Caso4 Then
+                                                If tipoCaso = CasoAprovacaoPendente.Caso4 Then
                                                     If listaSolicitacaoPlanejamento.Count > 0 Then
                                                         listaSolicitacaoAprovacaoPlanejamento.Add(solicitacao, solicitacao)
                                                     End If

@@ -51,7 +51,7 @@ Namespace Integracao.Cobrancas
         ''' Backed by pixInfo.emv. Reading gives an empty string when there is no pixInfo. Writing
         ''' creates pixInfo if needed, which makes key and txId usable afterwards.
         ''' </summary>
-        Public Property qrcode As String Implements IResultadoBoletoDigital.qrcode
+        Public Property qrcode As String
             Get
                 Return If(pixInfo Is Nothing, String.Empty, pixInfo.emv)
             End Get
@@ -65,7 +65,7 @@ Namespace Integracao.Cobrancas
         ''' Reads and writes pixInfo directly, so pixInfo must be set first. Unlike qrcode, this
         ''' property does not create pixInfo and throws NullReferenceException when it is Nothing.
         ''' </summary>
-        Public Property key As String Implements IResultadoBoletoDigital.key
+        Public Property key As String
             Get
                 Return pixInfo.key
             End Get
@@ -77,7 +77,7 @@ Namespace Integracao.Cobrancas
         ''' <summary>
         ''' Has the same rule as key: assign qrcode or pixInfo before reading or writing txId.
         ''' </summary>
-        Public Property txId As String Implements IResultadoBoletoDigital.txId
+        Public Property txId As String
             Get
                 Return pixInfo.txId
             End Get

@@ -16,9 +16,9 @@ Namespace IntegracaoMobileAPI.Cotacao
         ''' check is skipped and the approval goes ahead. tipoConfirmacaoCotServ defaults to -1 and
         ''' is passed through unchanged.
         ''' </summary>
-        Public Function AprovarSimulacao(simulacao As Cotacao.DTOs.AprovarSimulacaoDTO, Optional tipoConfirmacaoCotServ As Integer = -1) As Infra.ResultadoExecucao
+        Public Function AprovarSimulacao(simulacao As Cotacao.DTOs.AprovarSimulacaoDTO, Optional tipoConfirmacaoCotServ As Integer = -1) As ResultadoExecucao
             Try
-                Dim _resultadoExecucao = New Infra.ResultadoExecucao()
+                Dim _resultadoExecucao = New ResultadoExecucao()
                 Dim simulacaoInfo As New Repositorio.SimulacoesInfo
                 Dim gerUsuario As New Comp.GerUsuarios
 

@@ -23,7 +23,7 @@ Namespace ProxyComponentes.GestaoComentarioVendaCarteira
 
         Private gerenciadora As New GerAnexo
 
-        Public Function ExcluindoComentario(chave As String) As Boolean
+        Public Function ExcluindoComentario(chave As String) As Boolean Implements IComentarioVendaCarteiraRecebimento.ExcluindoComentario
             gerenciadora.ExcluindoComentario(chave)
         End Function
 

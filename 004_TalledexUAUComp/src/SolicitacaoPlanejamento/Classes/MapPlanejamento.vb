@@ -29,43 +29,43 @@ Namespace SolicitacaoPlanejamento.Classes
             End Get
         End Property
 
-        Public ReadOnly Property ComposicaoPlField() As String
+        Public ReadOnly Property ComposicaoPlField() As String Implements IMapPlanejamentoTotal.ComposicaoPlField
             Get
                 Return "codserv_tmp"
             End Get
         End Property
 
-        Public ReadOnly Property ContratoPlField() As String
+        Public ReadOnly Property ContratoPlField() As String Implements IMapPlanejamentoTotal.ContratoPlField
             Get
                 Return "contrato_tmp"
             End Get
         End Property
 
-        Public ReadOnly Property EmpresaPlField() As String
+        Public ReadOnly Property EmpresaPlField() As String Implements IMapPlanejamentoTotal.EmpresaPlField
             Get
                 Return "empresa_tmp"
             End Get
         End Property
 
-        Public ReadOnly Property InsumoPlField() As String
+        Public ReadOnly Property InsumoPlField() As String Implements IMapPlanejamentoTotal.InsumoPlField
             Get
                 Return "codins_tmp"
             End Get
         End Property
 
-        Public ReadOnly Property ItemPlField() As String
+        Public ReadOnly Property ItemPlField() As String Implements IMapPlanejamentoTotal.ItemPlField
             Get
                 Return "item_tmp"
             End Get
         End Property
 
-        Public ReadOnly Property MesPlField() As String
+        Public ReadOnly Property MesPlField() As String Implements IMapPlanejamentoTotal.MesPlField
             Get
                 Return "[mes]"
             End Get
         End Property
 
-        Public ReadOnly Property ObraPlField() As String
+        Public ReadOnly Property ObraPlField() As String Implements IMapPlanejamentoTotal.ObraPlField
             Get
                 Return "obra_tmp"
             End Get
@@ -75,27 +75,26 @@ Namespace SolicitacaoPlanejamento.Classes
         ''' "p[mes]" and "q[mes]" belong to this map. MapRePlanejamento uses "pr[mes]" and "pl[mes]"
         ''' in the same places, and the other field names are shared.
         ''' </summary>
-        Public ReadOnly Property PrecoPLField() As String
+        Public ReadOnly Property PrecoPLField() As String Implements IMapPlanejamentoTotal.PrecoPLField
             Get
                 Return "p[mes]"
             End Get
         End Property
 
-        Public ReadOnly Property ProdutoPlField() As String
+        Public ReadOnly Property ProdutoPlField() As String Implements IMapPlanejamentoTotal.ProdutoPlField
             Get
                 Return "produto_tmp"
             End Get
         End Property
 
-        Public ReadOnly Property QtdeServicoPlField() As String
+        Public ReadOnly Property QtdeServicoPlField() As String Implements IMapPlanejamentoTotal.QtdeServicoPlField
             Get
                 Return "q[mes]"
             End Get
         End Property
 
         ''' <summary>
-        ''' Returns the same column as QtdeServicoPlField. Only this property is part of
-        ''' IMapPlanejamentoTotal.
+        ''' Returns the same column as QtdeServicoPlField.
         ''' </summary>
         Public ReadOnly Property QuantidadePlFieldPl() As String Implements IMapPlanejamentoTotal.QuantidadePlFieldPl
             Get
@@ -103,7 +102,7 @@ Namespace SolicitacaoPlanejamento.Classes
             End Get
         End Property
 
-        Public ReadOnly Property TipoControlePLField() As String
+        Public ReadOnly Property TipoControlePLField() As String Implements IMapPlanejamentoTotal.TipoControlePLField
             Get
                 Return "tipocontrole_tmp"
             End Get

@@ -18,43 +18,43 @@ Namespace SolicitacaoPlanejamento.Classes
 
 #Region "Propriedades"
 
-        Public ReadOnly Property ComposicaoPlField() As String
+        Public ReadOnly Property ComposicaoPlField() As String Implements IMapPlanejamentoTotal.ComposicaoPlField
             Get
                 Return "codserv_tmp"
             End Get
         End Property
 
-        Public ReadOnly Property ContratoPlField() As String
+        Public ReadOnly Property ContratoPlField() As String Implements IMapPlanejamentoTotal.ContratoPlField
             Get
                 Return "contrato_tmp"
             End Get
         End Property
 
-        Public ReadOnly Property EmpresaPlField() As String
+        Public ReadOnly Property EmpresaPlField() As String Implements IMapPlanejamentoTotal.EmpresaPlField
             Get
                 Return "empresa_tmp"
             End Get
         End Property
 
-        Public ReadOnly Property InsumoPlField() As String
+        Public ReadOnly Property InsumoPlField() As String Implements IMapPlanejamentoTotal.InsumoPlField
             Get
                 Return "codins_tmp"
             End Get
         End Property
 
-        Public ReadOnly Property ItemPlField() As String
+        Public ReadOnly Property ItemPlField() As String Implements IMapPlanejamentoTotal.ItemPlField
             Get
                 Return "item_tmp"
             End Get
         End Property
 
-        Public ReadOnly Property MesPlField() As String
+        Public ReadOnly Property MesPlField() As String Implements IMapPlanejamentoTotal.MesPlField
             Get
                 Return "[mes]"
             End Get
         End Property
 
-        Public ReadOnly Property ObraPlField() As String
+        Public ReadOnly Property ObraPlField() As String Implements IMapPlanejamentoTotal.ObraPlField
             Get
                 Return "obra_tmp"
             End Get
@@ -64,27 +64,26 @@ Namespace SolicitacaoPlanejamento.Classes
         ''' The price column is "pr[mes]" here but "p[mes]" in MapPlanejamento. Price and quantity
         ''' columns are where the two maps differ.
         ''' </summary>
-        Public ReadOnly Property PrecoPLField() As String
+        Public ReadOnly Property PrecoPLField() As String Implements IMapPlanejamentoTotal.PrecoPLField
             Get
                 Return "pr[mes]"
             End Get
         End Property
 
-        Public ReadOnly Property ProdutoPlField() As String
+        Public ReadOnly Property ProdutoPlField() As String Implements IMapPlanejamentoTotal.ProdutoPlField
             Get
                 Return "produto_tmp"
             End Get
         End Property
 
-        Public ReadOnly Property QtdeServicoPlField() As String
+        Public ReadOnly Property QtdeServicoPlField() As String Implements IMapPlanejamentoTotal.QtdeServicoPlField
             Get
                 Return "pl[mes]"
             End Get
         End Property
 
         ''' <summary>
-        ''' Returns the same name as QtdeServicoPlField. Only this one is reachable through
-        ''' IMapPlanejamentoTotal, so the two must be changed together.
+        ''' Returns the same name as QtdeServicoPlField, so the two must be changed together.
         ''' </summary>
         Public ReadOnly Property QuantidadePlFieldPl() As String Implements IMapPlanejamentoTotal.QuantidadePlFieldPl
             Get
@@ -108,7 +107,7 @@ Namespace SolicitacaoPlanejamento.Classes
             End Get
         End Property
 
-        Public ReadOnly Property TipoControlePLField() As String
+        Public ReadOnly Property TipoControlePLField() As String Implements IMapPlanejamentoTotal.TipoControlePLField
             Get
                 Return "tipocontrole_tmp"
             End Get

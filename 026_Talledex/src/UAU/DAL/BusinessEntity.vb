@@ -57,6 +57,16 @@ Namespace UAU.DAL
             Return New String() {}
         End Function
 
+        ''' <summary>
+        ''' The columns of the table, named by the parameters of its update command; Nothing when
+        ''' the class builds none.
+        ''' </summary>
+        Friend Function TableColumns() As HashSet(Of String)
+            Dim cmd As UAUADODB.Command = GetUpdateCommand()
+            If cmd Is Nothing Then Return Nothing
+            Return New HashSet(Of String)(cmd.Parameters.Cast(Of UAUADODB.Parameter)().Select(Function(p) p.Name.Replace("@", "")), StringComparer.OrdinalIgnoreCase)
+        End Function
+
         ''' <summary>The identity column of the table, "" when it has none.</summary>
         Protected Overridable Function GetIdentityField() As String
             Return String.Empty
@@ -130,6 +140,13 @@ Namespace UAU.DAL
         Private ReadOnly Property IsOpen() As Boolean
             Get
                 Return _view IsNot Nothing AndAlso _view.State = UAUADODB.ObjectStateEnum.adStateOpen
+            End Get
+        End Property
+
+        ''' <summary>The fields of the current row of DefaultView, found by column name or position.</summary>
+        Public ReadOnly Property Fields() As UAUADODB.Fields
+            Get
+                Return DefaultView.Fields
             End Get
         End Property
 
@@ -306,8 +323,12 @@ Namespace UAU.DAL
             Return LoadFromSql(sp, Parameters, UAUADODB.CommandTypeEnum.adCmdStoredProc)
         End Function
 
-        ''' <summary>Rows of sql in a recordset of their own; DefaultView stays as it is.</summary>
-        Public Function LoadSqlRecordset(ByVal sql As String, Optional ByVal parameters As ListDictionary = Nothing, Optional ByVal commandType As UAUADODB.CommandTypeEnum = UAUADODB.CommandTypeEnum.adCmdText) As UAUADODB.Recordset
+        ''' <summary>
+        ''' Rows of sql in a recordset of their own; DefaultView stays as it is. TipoOrigemBanco is
+        ''' another name of commandType that callers give; when given, it is the one used.
+        ''' </summary>
+        Public Function LoadSqlRecordset(ByVal sql As String, Optional ByVal parameters As ListDictionary = Nothing, Optional ByVal commandType As UAUADODB.CommandTypeEnum = UAUADODB.CommandTypeEnum.adCmdText, Optional ByVal TipoOrigemBanco As UAUADODB.CommandTypeEnum = UAUADODB.CommandTypeEnum.adCmdUnspecified) As UAUADODB.Recordset
+            If TipoOrigemBanco <> UAUADODB.CommandTypeEnum.adCmdUnspecified Then commandType = TipoOrigemBanco
             Return FillRecordset(BuildCommand(sql, parameters, commandType))
         End Function
 
@@ -533,6 +554,15 @@ Namespace UAU.DAL
 
         Public Sub SetColumnNull(ByVal columnName As String)
             DefaultView.Fields(columnName).Value = DBNull.Value
+        End Sub
+
+        ''' <summary>The same checks on a field of the current row, as some table classes pass it.</summary>
+        Public Function IsColumnNull(ByVal field As UAUADODB.Field) As Boolean
+            Return Read(field) Is Nothing
+        End Function
+
+        Public Sub SetColumnNull(ByVal field As UAUADODB.Field)
+            Write(field, Nothing)
         End Sub
 
         Public Function GetColumn(ByVal columnName As String) As Object

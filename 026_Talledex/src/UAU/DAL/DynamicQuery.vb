@@ -74,6 +74,8 @@ Namespace UAU.DAL
         Private _distinct As Boolean = False
         Private _top As Integer = -1
         Private _lastParameters As New List(Of UAUADODB.Parameter)
+        ''' <summary>The columns of the entity's table, read once when a join first needs them.</summary>
+        Private _tableColumns As HashSet(Of String)
 
         Public Sub New(ByVal entity As BusinessEntity)
             _entity = entity
@@ -366,12 +368,18 @@ Namespace UAU.DAL
 
         ''' <summary>
         ''' A bare column name is bracketed, and qualified by its table when the query has joins;
-        ''' anything else (qualified names, expressions, *) is left as written.
+        ''' anything else (qualified names, expressions, *) is left as written. A column given with
+        ''' no table other than the entity's, and not among the columns the entity's update command
+        ''' names, is a joined table's: it is left for the server to find.
         ''' </summary>
         Protected Overridable Function QualifyColumn(ByVal column As String, ByVal tableAlias As String) As String
             If Not IsPlainName(column) OrElse IsNumeric(column) Then Return column
             If HasJoins Then
                 If String.IsNullOrEmpty(tableAlias) Then tableAlias = _entity.QuerySource
+                If String.Equals(tableAlias, _entity.QuerySource, StringComparison.OrdinalIgnoreCase) Then
+                    If _tableColumns Is Nothing Then _tableColumns = If(_entity.TableColumns(), New HashSet(Of String))
+                    If Not _tableColumns.Contains(column) Then Return "[" & column & "]"
+                End If
                 If IsPlainName(tableAlias) Then Return "[" & tableAlias & "].[" & column & "]"
             End If
             Return "[" & column & "]"

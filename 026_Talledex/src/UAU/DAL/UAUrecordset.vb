@@ -37,6 +37,28 @@ Namespace UAU.DAL
         Public Sub SetBookmark(ByVal bookmark As Object)
             Me.Bookmark = bookmark
         End Sub
+
+        ''' <summary>The rows this recordset shows; 0 while it is closed.</summary>
+        Public ReadOnly Property RowCount() As Integer
+            Get
+                If Me.State <> UAUADODB.ObjectStateEnum.adStateOpen Then Return 0
+                Return Me.RecordCount
+            End Get
+        End Property
+
+        ''' <summary>The recordset itself, as callers that read its rows through this name see it.</summary>
+        Public ReadOnly Property RecordSet() As UAUADODB.Recordset
+            Get
+                Return Me
+            End Get
+        End Property
+
+        ''' <summary>The same as RecordSet.</summary>
+        Public ReadOnly Property RowSet() As UAUADODB.Recordset
+            Get
+                Return Me
+            End Get
+        End Property
     End Class
 
 End Namespace

@@ -176,6 +176,8 @@ Namespace UAU.DAL
             [Or] = 2
             _Or = 2
             [Nothing] = 3
+            NULL = 3
+            Nenhum = 3
         End Enum
 
         '' A tabela/alias que foi atrelada ao parêmtro que está sendo setado...

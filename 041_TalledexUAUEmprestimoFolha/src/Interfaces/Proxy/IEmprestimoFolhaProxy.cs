@@ -11,8 +11,8 @@ namespace Talledex.UAU.EmprestimoFolha.Interfaces.Proxy
         /// <summary>
         /// Recupera as rubricas cadastradas no EMPRESTIMO_FOLHA_GERAIS que ainda não estão cadastradas no E-Consignado
         /// </summary>
-        /// <returns>Lista RDT, BASE que ainda não estão cadastratas no EMPRESTIMO_FOLHA_GERAIS</returns>
-        List<(string RDT, string BASE)> ConsultarRubricasGeraisNaoFixasEconsignado();
+        /// <returns>Lista Codigo, Descricao que ainda não estão cadastratas no EMPRESTIMO_FOLHA_GERAIS</returns>
+        List<(string Codigo, string Descricao)> ConsultarRubricasGeraisNaoFixasEconsignado();
 
         /// <summary>
         /// Busca das empresas não encontradas que não estão no E-Consignado
@@ -23,19 +23,19 @@ namespace Talledex.UAU.EmprestimoFolha.Interfaces.Proxy
         /// <summary>
         /// Busca dos funcionários não encontrados que não estão no E-Consignado
         /// </summary>
-        /// <param name="listaFuncionarios">Lista CNPJ e CPF a pesquisa</param>
-        List<(string CPF, string COD_EMPRESA)> ConsultarFuncionariosNaoEncontradosEConsignado(List<(string CPF, string COD_EMPRESA)> listaFuncionarios);
+        /// <param name="listaFuncionarios">Lista CPF e matrícula a pesquisa</param>
+        List<(string Cpf, string Matricula)> ConsultarFuncionariosNaoEncontradosEConsignado(List<(string Cpf, string Matricula)> listaFuncionarios);
 
         /// <summary>Faz validação de integridade dos dados de funcionários cadastrados no eConsignado em comparação aos dados de empregados do UAU</summary>
-        /// <param name="listaValidacao">VlX: campo QUESTÃO</param>
-        /// <returns>Lista Funcionario e seus status de correspondência</returns>
-        List<(string Colaborador, string Empresa, string VlX)> ValidarConsistenciaFuncionariosEmpresas(List<(string Colaborador, string Empresa, string Funcionario, string VlX)> listaValidacao);
+        /// <param name="listaValidacao">Empresa, CPF, matrícula e início do contrato</param>
+        /// <returns>Lista CPF, matrícula e competência dos funcionários sem correspondência</returns>
+        List<(string Cpf, string Matricula, string Competencia)> ValidarConsistenciaFuncionariosEmpresas(List<(string EmpresaNumero, string Cpf, string Matricula, string DataInicioContrato)> listaValidacao);
 
         /// <summary>
         /// Each tuple is one validation row of six text columns; the result is the actions column
         /// content.
         /// </summary>
-        string PreencherColunaAcoes(List<(string, string, string, string, string, string)> listaValidacao);
+        string PreencherColunaAcoes(List<(string EmpresaNumero, string Cpf, string Matricula, string contrato, string competenciaValidFimDesconto, string competenciaValidInicio)> listaValidacao);
 
         /// <summary>
         /// Na verificação de consistência, por exemplo, quando tiver

@@ -42,7 +42,7 @@ Namespace IntegracaoMobileAPI.Cotacao.DTOs
 
     <System.Runtime.InteropServices.ComVisible(False)>
     Public Class CotacaoMobDTO
-        Inherits Webservice.MobileDTOs.CotacaoDTO
+        Inherits CotacaoDTO
 
         Public Property QuantidadeSimulacao As Integer
 

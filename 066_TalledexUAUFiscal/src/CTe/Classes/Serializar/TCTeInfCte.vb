@@ -20,6 +20,18 @@ Namespace CTe.Classes.Serializar
 
         Private idField As String
 
+        Private emitField As TCTeInfCteEmit
+
+        Private remField As TCTeInfCteRem
+
+        Private expedField As TCTeInfCteExped
+
+        Private recebField As TCTeInfCteReceb
+
+        Private destField As TCTeInfCteDest
+
+        Private vPrestField As TCTeInfCteVPrest
+
         '''<remarks/>
         Public Property ide() As TCTeInfCteIde
             Get
@@ -72,6 +84,66 @@ System.Xml.Serialization.XmlElementAttribute("infCteAnu", GetType(TCTeInfCteInfC
             End Get
             Set
                 Me.idField = value
+            End Set
+        End Property
+
+        '''<remarks/>
+        Public Property emit() As TCTeInfCteEmit
+            Get
+                Return Me.emitField
+            End Get
+            Set
+                Me.emitField = value
+            End Set
+        End Property
+
+        '''<remarks/>
+        Public Property [rem]() As TCTeInfCteRem
+            Get
+                Return Me.remField
+            End Get
+            Set
+                Me.remField = value
+            End Set
+        End Property
+
+        '''<remarks/>
+        Public Property exped() As TCTeInfCteExped
+            Get
+                Return Me.expedField
+            End Get
+            Set
+                Me.expedField = value
+            End Set
+        End Property
+
+        '''<remarks/>
+        Public Property receb() As TCTeInfCteReceb
+            Get
+                Return Me.recebField
+            End Get
+            Set
+                Me.recebField = value
+            End Set
+        End Property
+
+        '''<remarks/>
+        Public Property dest() As TCTeInfCteDest
+            Get
+                Return Me.destField
+            End Get
+            Set
+                Me.destField = value
+            End Set
+        End Property
+
+        '''<remarks/>
+        Public Property vPrest() As TCTeInfCteVPrest
+            Get
+                Return Me.vPrestField
+            End Get
+            Set
+                Me.vPrestField = value
             End Set
         End Property
     End Class
@@ -367,6 +439,259 @@ System.Xml.Serialization.XmlElementAttribute("infCteAnu", GetType(TCTeInfCteInfC
             End Get
             Set
                 Me.rNTRCField = value
+            End Set
+        End Property
+    End Class
+
+    '''<remarks/>
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Xml", "4.0.30319.34234"),  _
+     System.SerializableAttribute(),  _
+     System.Diagnostics.DebuggerStepThroughAttribute(),  _
+     System.ComponentModel.DesignerCategoryAttribute("code"),  _
+     System.Xml.Serialization.XmlTypeAttribute(AnonymousType:=true, [Namespace]:="http://www.portalfiscal.inf.br/cte")>  _
+    Partial Public Class TCTeInfCteEmit
+
+        Private cNPJField As String
+
+        Private iEField As String
+
+        Private iESTField As String
+
+        Private xNomeField As String
+
+        '''<remarks/>
+        Public Property CNPJ() As String
+            Get
+                Return Me.cNPJField
+            End Get
+            Set
+                Me.cNPJField = value
+            End Set
+        End Property
+
+        '''<remarks/>
+        Public Property IE() As String
+            Get
+                Return Me.iEField
+            End Get
+            Set
+                Me.iEField = value
+            End Set
+        End Property
+
+        '''<remarks/>
+        Public Property IEST() As String
+            Get
+                Return Me.iESTField
+            End Get
+            Set
+                Me.iESTField = value
+            End Set
+        End Property
+
+        '''<remarks/>
+        Public Property xNome() As String
+            Get
+                Return Me.xNomeField
+            End Get
+            Set
+                Me.xNomeField = value
+            End Set
+        End Property
+    End Class
+
+    '''<remarks/>
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Xml", "4.0.30319.34234"),  _
+     System.SerializableAttribute(),  _
+     System.Diagnostics.DebuggerStepThroughAttribute(),  _
+     System.ComponentModel.DesignerCategoryAttribute("code"),  _
+     System.Xml.Serialization.XmlTypeAttribute(AnonymousType:=true, [Namespace]:="http://www.portalfiscal.inf.br/cte")>  _
+    Partial Public Class TCTeInfCteRem
+
+        Private itemField As String
+
+        Private itemElementNameField As Talledex.UAU.Fiscal.NFe.Classes.Serializar.ItemChoiceTypeCTe
+
+        Private xNomeField As String
+
+        '''<remarks/>
+        <System.Xml.Serialization.XmlElementAttribute("CNPJ", GetType(String)),  _
+         System.Xml.Serialization.XmlElementAttribute("CPF", GetType(String)),  _
+         System.Xml.Serialization.XmlChoiceIdentifierAttribute("ItemElementName")>  _
+        Public Property Item() As String
+            Get
+                Return Me.itemField
+            End Get
+            Set
+                Me.itemField = value
+            End Set
+        End Property
+
+        '''<remarks/>
+        <System.Xml.Serialization.XmlIgnoreAttribute()>  _
+        Public Property ItemElementName() As Talledex.UAU.Fiscal.NFe.Classes.Serializar.ItemChoiceTypeCTe
+            Get
+                Return Me.itemElementNameField
+            End Get
+            Set
+                Me.itemElementNameField = value
+            End Set
+        End Property
+
+        '''<remarks/>
+        Public Property xNome() As String
+            Get
+                Return Me.xNomeField
+            End Get
+            Set
+                Me.xNomeField = value
+            End Set
+        End Property
+    End Class
+
+    '''<remarks/>
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Xml", "4.0.30319.34234"),  _
+     System.SerializableAttribute(),  _
+     System.Diagnostics.DebuggerStepThroughAttribute(),  _
+     System.ComponentModel.DesignerCategoryAttribute("code"),  _
+     System.Xml.Serialization.XmlTypeAttribute(AnonymousType:=true, [Namespace]:="http://www.portalfiscal.inf.br/cte")>  _
+    Partial Public Class TCTeInfCteExped
+
+        Private itemField As String
+
+        Private itemElementNameField As Talledex.UAU.Fiscal.NFe.Classes.Serializar.ItemChoiceTypeCTe
+
+        Private xNomeField As String
+
+        '''<remarks/>
+        <System.Xml.Serialization.XmlElementAttribute("CNPJ", GetType(String)),  _
+         System.Xml.Serialization.XmlElementAttribute("CPF", GetType(String)),  _
+         System.Xml.Serialization.XmlChoiceIdentifierAttribute("ItemElementName")>  _
+        Public Property Item() As String
+            Get
+                Return Me.itemField
+            End Get
+            Set
+                Me.itemField = value
+            End Set
+        End Property
+
+        '''<remarks/>
+        <System.Xml.Serialization.XmlIgnoreAttribute()>  _
+        Public Property ItemElementName() As Talledex.UAU.Fiscal.NFe.Classes.Serializar.ItemChoiceTypeCTe
+            Get
+                Return Me.itemElementNameField
+            End Get
+            Set
+                Me.itemElementNameField = value
+            End Set
+        End Property
+
+        '''<remarks/>
+        Public Property xNome() As String
+            Get
+                Return Me.xNomeField
+            End Get
+            Set
+                Me.xNomeField = value
+            End Set
+        End Property
+    End Class
+
+    '''<remarks/>
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Xml", "4.0.30319.34234"),  _
+     System.SerializableAttribute(),  _
+     System.Diagnostics.DebuggerStepThroughAttribute(),  _
+     System.ComponentModel.DesignerCategoryAttribute("code"),  _
+     System.Xml.Serialization.XmlTypeAttribute(AnonymousType:=true, [Namespace]:="http://www.portalfiscal.inf.br/cte")>  _
+    Partial Public Class TCTeInfCteReceb
+
+        Private itemField As String
+
+        Private itemElementNameField As Talledex.UAU.Fiscal.NFe.Classes.Serializar.ItemChoiceTypeCTe
+
+        Private xNomeField As String
+
+        '''<remarks/>
+        <System.Xml.Serialization.XmlElementAttribute("CNPJ", GetType(String)),  _
+         System.Xml.Serialization.XmlElementAttribute("CPF", GetType(String)),  _
+         System.Xml.Serialization.XmlChoiceIdentifierAttribute("ItemElementName")>  _
+        Public Property Item() As String
+            Get
+                Return Me.itemField
+            End Get
+            Set
+                Me.itemField = value
+            End Set
+        End Property
+
+        '''<remarks/>
+        <System.Xml.Serialization.XmlIgnoreAttribute()>  _
+        Public Property ItemElementName() As Talledex.UAU.Fiscal.NFe.Classes.Serializar.ItemChoiceTypeCTe
+            Get
+                Return Me.itemElementNameField
+            End Get
+            Set
+                Me.itemElementNameField = value
+            End Set
+        End Property
+
+        '''<remarks/>
+        Public Property xNome() As String
+            Get
+                Return Me.xNomeField
+            End Get
+            Set
+                Me.xNomeField = value
+            End Set
+        End Property
+    End Class
+
+    '''<remarks/>
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Xml", "4.0.30319.34234"),  _
+     System.SerializableAttribute(),  _
+     System.Diagnostics.DebuggerStepThroughAttribute(),  _
+     System.ComponentModel.DesignerCategoryAttribute("code"),  _
+     System.Xml.Serialization.XmlTypeAttribute(AnonymousType:=true, [Namespace]:="http://www.portalfiscal.inf.br/cte")>  _
+    Partial Public Class TCTeInfCteDest
+
+        Private itemField As String
+
+        Private itemElementNameField As Talledex.UAU.Fiscal.NFe.Classes.Serializar.ItemChoiceTypeCTe
+
+        Private xNomeField As String
+
+        '''<remarks/>
+        <System.Xml.Serialization.XmlElementAttribute("CNPJ", GetType(String)),  _
+         System.Xml.Serialization.XmlElementAttribute("CPF", GetType(String)),  _
+         System.Xml.Serialization.XmlChoiceIdentifierAttribute("ItemElementName")>  _
+        Public Property Item() As String
+            Get
+                Return Me.itemField
+            End Get
+            Set
+                Me.itemField = value
+            End Set
+        End Property
+
+        '''<remarks/>
+        <System.Xml.Serialization.XmlIgnoreAttribute()>  _
+        Public Property ItemElementName() As Talledex.UAU.Fiscal.NFe.Classes.Serializar.ItemChoiceTypeCTe
+            Get
+                Return Me.itemElementNameField
+            End Get
+            Set
+                Me.itemElementNameField = value
+            End Set
+        End Property
+
+        '''<remarks/>
+        Public Property xNome() As String
+            Get
+                Return Me.xNomeField
+            End Get
+            Set
+                Me.xNomeField = value
             End Set
         End Property
     End Class

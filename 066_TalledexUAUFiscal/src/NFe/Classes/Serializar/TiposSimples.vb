@@ -461,18 +461,24 @@ Namespace NFe.Classes.Serializar
     End Enum
 
     ''' <summary>
-    ''' Modelo do documento fiscal referenciado.
+    ''' Modelo do documento fiscal referenciado. It is the choice identifier of NFref's NotaRef: each
+    ''' member is named after the element it selects and valued with the model code (CodModelo_mnf)
+    ''' that references it; the fiscal-coupon models 2B, 2C and 2D have no number and take 2.
     ''' </summary>
     <System.SerializableAttribute(),
     System.CodeDom.Compiler.GeneratedCodeAttribute("xsd", "4.0.30319.33440"),
-    System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://www.portalfiscal.inf.br/nfe")>
+    System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://www.portalfiscal.inf.br/nfe", IncludeInSchema:=False)>
     Public Enum TModRef
 
-        <System.Xml.Serialization.XmlEnumAttribute("01")>
-        Item01
+        refNF = 1
 
-        <System.Xml.Serialization.XmlEnumAttribute("02")>
-        Item02
+        refECF = 2
+
+        refNFP = 4
+
+        refNFe = 55
+
+        refCTe = 57
 
     End Enum
 

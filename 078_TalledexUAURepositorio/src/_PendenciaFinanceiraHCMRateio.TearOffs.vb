@@ -1,17 +1,10 @@
 Imports Talledex.UAU.DAL
 
 ''' <summary>
-''' The row fields and the clauses of PendenciaFinanceiraHCMRateio that its properties and Where,
-''' Aggregate and Joins read (the file that declared them, _PendenciaFinanceiraHCMRateio.vb, repeats
-''' _PendenciaFinanceiraHCMRateio.4.vb and stays out of the build); the aggregate tear-offs of the
-''' columns that AggregateClause names, and the join clause's constructor and tear-off.
+''' The aggregate tear-offs of the PendenciaFinanceiraHCMRateio columns that AggregateClause names,
+''' and the join clause's constructor and tear-off.
 ''' </summary>
 Partial Public MustInherit Class _PendenciaFinanceiraHCMRateio
-
-    Private fields As _PendenciaFinanceiraHCMRateio.MyFields = New _PendenciaFinanceiraHCMRateio.MyFields()
-    Private _whereClause As _PendenciaFinanceiraHCMRateio.WhereClause = Nothing
-    Private _aggregateClause As _PendenciaFinanceiraHCMRateio.AggregateClause = Nothing
-    Private _joins As _PendenciaFinanceiraHCMRateio.JoinsProxy = Nothing
 
     Partial Public Class AggregateClause
         Partial Public Class TearOffAggregateParameter
