@@ -217,7 +217,7 @@ Public Class DtoDadosAprovacaoPainel
 
                 'Também filtrando apenas pela Empresa e Obra do ObrUsr.
                 .Joins.Add("Departamentos", DAL.JoinParameter.enumJoinType.LeftJoin)
-                .Joins("Departamentos").AddJoinCondition(.Joins("AprovacaoPlanejamento"), Talledex.UAU.Repositorio.AprovacaoPlanejamento.Parameters.CodDep_ApPlan).JoinColumn = Global.Talledex.UAU.Repositorio.Usuarios.Parameters.Cod_cad.ColumnName
+                .Joins("Departamentos").AddJoinCondition(.Joins("AprovacaoPlanejamento"), Talledex.UAU.Repositorio.AprovacaoPlanejamento.Parameters.CodDep_ApPlan).JoinColumn = Global.Talledex.UAU.Repositorio.Departamentos.Parameters.Cod_cad.ColumnName
                 .Joins.Add(String.Format("SELECT * FROM fn_ListEmpObr('{0}',',')", Replace(sEmpObras, "'", "''")), "EmpObras", DAL.JoinParameter.enumJoinType.InnerJoin, True)
                 .Joins("EmpObras").AddJoinCondition(.Joins("SolicitacaoAprovacaoPlanejamento"), SolicitacaoAprovacaoPlanejamento.Parameters.Empresa_sap).JoinColumn = "Empresa"
                 .Joins("EmpObras").AddJoinCondition(.Joins("SolicitacaoAprovacaoPlanejamento"), SolicitacaoAprovacaoPlanejamento.Parameters.Obra_sap).JoinColumn = "Obra"
@@ -264,7 +264,7 @@ Public Class DtoDadosAprovacaoPainel
                 .Joins("AprovEmpDepartamento").AddJoinCondition(.Joins("UsrLot"), UsrLot.Parameters.Depto_ul).JoinColumn = global.Talledex.UAU.Repositorio.AprovEmpDepartamento.Parameters.CodDep_ApEmpDep.ColumnName
 
                 .Joins.Add("Departamentos", DAL.JoinParameter.enumJoinType.InnerJoin)
-                .Joins("Departamentos").AddJoinCondition(.Joins("AprovEmpDepartamento"), global.Talledex.UAU.Repositorio.AprovEmpDepartamento.Parameters.CodDep_ApEmpDep).JoinColumn = Global.Talledex.UAU.Repositorio.Usuarios.Parameters.Cod_cad.ColumnName
+                .Joins("Departamentos").AddJoinCondition(.Joins("AprovEmpDepartamento"), global.Talledex.UAU.Repositorio.AprovEmpDepartamento.Parameters.CodDep_ApEmpDep).JoinColumn = Global.Talledex.UAU.Repositorio.Departamentos.Parameters.Cod_cad.ColumnName
 
                 .Joins.Add("AprovEmpresa", DAL.JoinParameter.enumJoinType.InnerJoin)
                 .Joins("AprovEmpresa").AddJoinCondition(.Joins("AprovEmpDepartamento"), global.Talledex.UAU.Repositorio.AprovEmpDepartamento.Parameters.Num_ApEmpDep).JoinColumn = global.Talledex.UAU.Repositorio.AprovEmpresa.Parameters.Num_ApEmp.ColumnName
@@ -321,7 +321,7 @@ Public Class DtoDadosAprovacaoPainel
 
 
                 .Joins.Add("Departamentos", DAL.JoinParameter.enumJoinType.InnerJoin)
-                .Joins("Departamentos").AddJoinCondition(.Joins("FaixaAprovDepartamento"), FaixaAprovDepartamento.Parameters.CodCadDepartamentos_fApDep).JoinColumn = Global.Talledex.UAU.Repositorio.Usuarios.Parameters.Cod_cad.ColumnName
+                .Joins("Departamentos").AddJoinCondition(.Joins("FaixaAprovDepartamento"), FaixaAprovDepartamento.Parameters.CodCadDepartamentos_fApDep).JoinColumn = Global.Talledex.UAU.Repositorio.Departamentos.Parameters.Cod_cad.ColumnName
 
                 .Joins.Add("FaixaAprovacao", DAL.JoinParameter.enumJoinType.InnerJoin)
                 .Joins("FaixaAprovacao").AddJoinCondition(.Joins("FaixaAprovDepartamento"), FaixaAprovDepartamento.Parameters.NumEstAp_fApDep).JoinColumn = FaixaAprovacao.Parameters.NumEstAp_faixaAp.ColumnName
@@ -376,7 +376,7 @@ Public Class DtoDadosAprovacaoPainel
                 .Joins("UsrLot").Login_usr.JoinColumn = "User_ul"
 
                 .Joins.Add("Departamentos", DAL.JoinParameter.enumJoinType.LeftJoin)
-                .Joins("Departamentos").AddJoinCondition(.Joins("UsrLot"), UsrLot.Parameters.Depto_ul).JoinColumn = Global.Talledex.UAU.Repositorio.Usuarios.Parameters.Cod_cad.ColumnName
+                .Joins("Departamentos").AddJoinCondition(.Joins("UsrLot"), UsrLot.Parameters.Depto_ul).JoinColumn = Global.Talledex.UAU.Repositorio.Departamentos.Parameters.Cod_cad.ColumnName
 
                 .Where.Status_usr.Value = 0
                 .Where.Status_usr.UseParameter = False

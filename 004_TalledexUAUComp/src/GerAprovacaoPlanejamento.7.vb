@@ -220,7 +220,7 @@ Partial Public Class GerAprovacaoPlanejamento
                 .Query.AddResultColumn("SelecaoAprovacao_isap")
 
                 'Adiciona a junção "InnerJoin com a tabela "PlanilhaTotal" para trazer a descrição, linha e categoria da composição específica do item da planilha total
-                .Joins.Add("PlanTotal", Repositorio._ItensSolicitacaoAprovacaoPlanejamento.JoinTypes.InnerJoin)
+                .Joins.Add("PlanTotal", JoinParameter.enumJoinType.InnerJoin)
                 .Joins("PlanTotal").Empresa_isap.JoinColumn = "Empresa_plt"
                 .Joins("PlanTotal").Obra_isap.JoinColumn = "Obra_plt"
                 .Joins("PlanTotal").Item_isap.JoinColumn = "Item_plt"
@@ -229,14 +229,14 @@ Partial Public Class GerAprovacaoPlanejamento
                 .Joins("PlanTotal").Contrato_isap.JoinColumn = "Contrato_plt"
 
                 'Adiciona a junção "LeftJoin com a tabela "PlanilhaProduto" para associar o responsável pelo produto da solicitação
-                .Joins.Add("PlanProd", Repositorio._ItensSolicitacaoAprovacaoPlanejamento.JoinTypes.LeftJoin)
+                .Joins.Add("PlanProd", JoinParameter.enumJoinType.LeftJoin)
                 .Joins("PlanProd").Empresa_isap.JoinColumn = "Empresa_ppl"
                 .Joins("PlanProd").Obra_isap.JoinColumn = "Obra_ppl"
                 .Joins("PlanProd").Prod_isap.JoinColumn = "Prod_ppl"
                 .Joins("PlanProd").Contrato_isap.JoinColumn = "Contrato_ppl"
 
                 'Adiciona a junção "LeftJoin com a tabela "Pessoas" para associar o nome do responsável pelo produto
-                .Joins.Add("Pessoas", Repositorio._ItensSolicitacaoAprovacaoPlanejamento.JoinTypes.LeftJoin)
+                .Joins.Add("Pessoas", JoinParameter.enumJoinType.LeftJoin)
                 .Joins("Pessoas").Contrato_isap.JoinColumn = "Cod_pes"
 
 
@@ -292,13 +292,13 @@ Partial Public Class GerAprovacaoPlanejamento
                 .Query.AddResultExpression(" Cod_ins + ' - ' + Descr_ins AS Insumo")
                 .Query.AddResultExpression(" Cod_comp + ' - ' + Descr_comp AS Servico")
 
-                .Joins.Add("SolicitacaoAprovacaoPlanejamento", Repositorio._ItensSolicitacaoAprovacaoPlanejamento.JoinTypes.InnerJoin)
+                .Joins.Add("SolicitacaoAprovacaoPlanejamento", JoinParameter.enumJoinType.InnerJoin)
                 .Joins("SolicitacaoAprovacaoPlanejamento").NumSap_isap.JoinColumn = "Num_sap"
 
-                .Joins.Add("InsumosGeral", Repositorio._ItensSolicitacaoAprovacaoPlanejamento.JoinTypes.InnerJoin)
+                .Joins.Add("InsumosGeral", JoinParameter.enumJoinType.InnerJoin)
                 .Joins("InsumosGeral").Ins_isap.JoinColumn = "Cod_ins"
 
-                .Joins.Add("Composicoes", Repositorio._ItensSolicitacaoAprovacaoPlanejamento.JoinTypes.InnerJoin)
+                .Joins.Add("Composicoes", JoinParameter.enumJoinType.InnerJoin)
                 .Joins("Composicoes").Comp_isap.JoinColumn = "Cod_comp"
 
                 .Where.Empresa_isap.Value = CodigoEmpresa

@@ -286,11 +286,11 @@ Partial Public Class GerAprovacaoPlanejamento
             ' Despite its name, lstPlAlterado holds original-plan rows that match product,
             ' contract, item, composition and insumo.
             lstPlAlterado.AddRange(From I In lstPl
-                                   Where I.ProdutoPl = infoItensAprovacao.Produto_isap AndAlso
+                                   Where I.ProdutoPl = infoItensAprovacao.Prod_isap AndAlso
                                          I.ContratoPl = infoItensAprovacao.Contrato_isap AndAlso
                                          I.ItemPl = infoItensAprovacao.Item_isap AndAlso
-                                         I.ComposicaoPl = infoItensAprovacao.Composicao_isap AndAlso
-                                         I.InsumoPl = infoItensAprovacao.Insumo_isap
+                                         I.ComposicaoPl = infoItensAprovacao.Comp_isap AndAlso
+                                         I.InsumoPl = infoItensAprovacao.Ins_isap
                                    Select I)
             ' If several rows match, only the first one is used.
             If lstPlAlterado.Count > 0 Then

@@ -127,7 +127,7 @@ Partial Public Class GerCapacitacao
 
             ' First day of the reference month, used both as the default end of open leaves and as
             ' the payroll month to match.
-            Dim strDataInicioMes = FormatarDataBD(Global.Talledex.UAU.Repositorio.RetornaInicioFimMes(Enumeradores.TipoDataRetorno.InicioMes, mesReferencia))
+            Dim strDataInicioMes = FormatarDataBD(MetodosGerais.RetornaInicioFimMes(Enumeradores.TipoDataRetorno.InicioMes, mesReferencia))
             Dim strSQL As New StringBuilder
             With strSQL
 

@@ -578,14 +578,14 @@ Public Class GerDashBoard
                 paramInfo = New InfoUAUParametroInfo
 
                 'Passando a informação par a o vetor
-                paramInfo.Numcgr_iconsp = 0
-                paramInfo.IntExtCgr_iconsp = EnumOrigemVisualizadoreResultado.UAU
-                paramInfo.Parametrocgr_iconsp = CStr(dsParam.Tables(0).Rows(regParam).Item("Parametro_pgr"))
-                paramInfo.Descr_iconsp = CStr(dsParam.Tables(0).Rows(regParam).Item("Descr_pgr"))
-                paramInfo.Tipo_iconsp = CByte(dsParam.Tables(0).Rows(regParam).Item("Tipo_pgr"))
-                paramInfo.ConsParam_iconsp = CByte(dsParam.Tables(0).Rows(regParam).Item("ConsParam_pgr"))
-                paramInfo.MultiSelecao_iconsp = CBool(dsParam.Tables(0).Rows(regParam).Item("MultiSelecao_pgr"))
-                paramInfo.Valor_iconsp = CStr(dsParam.Tables(0).Rows(regParam).Item("ValorDef_dashp"))
+                paramInfo.NumCons_Ipgr = 0
+                paramInfo.IntExtCons_Ipgr = EnumOrigemVisualizadoreResultado.UAU
+                paramInfo.Parametro_Ipgr = CStr(dsParam.Tables(0).Rows(regParam).Item("Parametro_pgr"))
+                paramInfo.Descr_Ipgr = CStr(dsParam.Tables(0).Rows(regParam).Item("Descr_pgr"))
+                paramInfo.Tipo_Ipgr = CByte(dsParam.Tables(0).Rows(regParam).Item("Tipo_pgr"))
+                paramInfo.ConsParam_Ipgr = CByte(dsParam.Tables(0).Rows(regParam).Item("ConsParam_pgr"))
+                paramInfo.MultiSelecao_Ipgr = CBool(dsParam.Tables(0).Rows(regParam).Item("MultiSelecao_pgr"))
+                paramInfo.Valor_Ipgr = CStr(dsParam.Tables(0).Rows(regParam).Item("ValorDef_dashp"))
 
                 'Passagem para o vetor
                 vetReturn(regParam) = paramInfo

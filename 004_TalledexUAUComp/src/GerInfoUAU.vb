@@ -451,18 +451,18 @@ Public Class GerInfoUAU
                 ParametroGeralinfo = New InfoUAUParametroInfo
 
                 With ParametroGeralinfo
-                    .Numcgr_iconsp = InfoUAUConsultaGeral.GetColumn("Num_cgr")
-                    .IntExtCgr_iconsp = InfoUAUConsultaGeral.GetColumn("IntExt_cgr")
+                    .NumCons_Ipgr = InfoUAUConsultaGeral.GetColumn("Num_cgr")
+                    .IntExtCons_Ipgr = InfoUAUConsultaGeral.GetColumn("IntExt_cgr")
 
-                    .Parametrocgr_iconsp = InfoUAUParametro.GetColumn("Parametrocgr_iconsp").ToString
-                    .Descr_iconsp = InfoUAUParametro.GetColumn("Descr_iconsp").ToString
-                    .Tipo_iconsp = InfoUAUParametro.GetColumn("Tipo_iconsp")
+                    .Parametro_Ipgr = InfoUAUParametro.GetColumn("Parametrocgr_iconsp").ToString
+                    .Descr_Ipgr = InfoUAUParametro.GetColumn("Descr_iconsp").ToString
+                    .Tipo_Ipgr = InfoUAUParametro.GetColumn("Tipo_iconsp")
 
                     'Caso a data seja preenchida,deverá ser carregada com a data atual do servidor
-                    If .Tipo_iconsp = 2 AndAlso InfoUAUParametro.GetColumn("Valor_iconsp") = "'DATA'" Then
-                        .Valor_iconsp = Now().Date
+                    If .Tipo_Ipgr = 2 AndAlso InfoUAUParametro.GetColumn("Valor_iconsp") = "'DATA'" Then
+                        .Valor_Ipgr = Now().Date
                     Else
-                        .Valor_iconsp = InfoUAUParametro.GetColumn("Valor_iconsp").ToString
+                        .Valor_Ipgr = InfoUAUParametro.GetColumn("Valor_iconsp").ToString
                     End If
                 End With
                 arrParametros(i) = ParametroGeralinfo

@@ -432,7 +432,7 @@ Partial Public Class GerItensSimuladosConf
                     Next
 
                     lstItensVinculo = New List(Of Repositorio.ItemPedSIInfo)
-                    lstItensVinculo.AddRange(itensPedido.listSiItemPed.Where(Function(p) p.codPedido_pedSI = pedido.cod_ped AndAlso p.Empresa_pediSI = pedido.Empresa_ped).Select(Function(listSi) listSi))
+                    lstItensVinculo.AddRange(itensPedido.listSiItemPed.Where(Function(p) p.NumPedido_pedsi = pedido.cod_ped AndAlso p.Empresa_pedsi = pedido.Empresa_ped).Select(Function(listSi) listSi))
                     pedidos.adicionarListaItemVinculosRange(lstItensVinculo)
 
                     ' This supplier comes from the lookup of the last item processed for this

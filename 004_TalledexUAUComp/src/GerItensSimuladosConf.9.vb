@@ -312,7 +312,7 @@ Partial Public Class GerItensSimuladosConf
                             ' quantity, quotation and input of the loaded item.
                             ListaItensDoProcessoReaprov.Where(Function(itm) itm.Equals(y)).ToList().ForEach(Sub(Item)
                                                                                                                 Item.QtdeCot_Temp = repItensCompras.QtdeCot_temp
-                                                                                                                Item.Cotacao_Temp = repItensCompras.NumCotacao_temp
+                                                                                                                Item.Cotacao_Temp = repItensCompras.Cotacao_temp
                                                                                                                 Item.CodInsumo = repItensCompras.Insumo_temp
                                                                                                             End Sub)
 

@@ -55,7 +55,7 @@ Partial Public Class GerManutencaoPat
                     .Joins.Add(ItensManut.Joins.InsumosGeral, JoinTipo)
                     ' This join is on ItensManut's own CodIns column, so it can be added without
                     ' any other join in place.
-                    .Joins(ItensManut.Joins.InsumosGeral).CodIns_ItensMnt.JoinColumn = InsumosGeral.Columns.Cod_ins
+                    .Joins(ItensManut.Joins.InsumosGeral).CodIns_ItensMnt.JoinColumn = InsumosGeral.ColumnNames.Cod_ins
                 End With
             Catch ex As Exception
                 Throw
@@ -68,7 +68,7 @@ Partial Public Class GerManutencaoPat
                     ' The condition is built against the InsumosGeral join, so
                     ' ItensManut_Join_InsumosGeral must already have run on this repositorio
                     ' before this join is added.
-                    .Joins(ItensManut.Joins.UnidInsumoGeral).AddJoinCondition(.Joins(ItensManut.Joins.InsumosGeral), InsumosGeral.Parameters.Cod_ins, WhereParameter.Operand.Equal).JoinColumn = UnidInsumoGeral.Columns.CodIns_UnIns
+                    .Joins(ItensManut.Joins.UnidInsumoGeral).AddJoinCondition(.Joins(ItensManut.Joins.InsumosGeral), InsumosGeral.Parameters.Cod_ins, WhereParameter.Operand.Equal).JoinColumn = UnidInsumoGeral.ColumnNames.CodIns_UnIns
                 End With
             Catch ex As Exception
                 Throw
@@ -81,11 +81,11 @@ Partial Public Class GerManutencaoPat
                     ' These properties belong to ItensManut itself, so the match is on its own
                     ' columns. Empresa, Obra, Insumo, NumPedido and ItemPed together form the
                     ' link, and dropping any one widens the match.
-                    .Joins(ItensManut.Joins.ItensCot_temp).Empresa_ItensMnt.JoinColumn = ItensCot_temp.Columns.Empresa_temp
-                    .Joins(ItensManut.Joins.ItensCot_temp).Obra_ItensMnt.JoinColumn = ItensCot_temp.Columns.Obra_temp
-                    .Joins(ItensManut.Joins.ItensCot_temp).Insumo_ItensMnt.JoinColumn = ItensCot_temp.Columns.Insumo_temp
-                    .Joins(ItensManut.Joins.ItensCot_temp).NumPedido_ItensMnt.JoinColumn = ItensCot_temp.Columns.NumPedido_temp
-                    .Joins(ItensManut.Joins.ItensCot_temp).ItemPed_ItensMnt.JoinColumn = ItensCot_temp.Columns.ItemPed_Temp
+                    .Joins(ItensManut.Joins.ItensCot_temp).Empresa_ItensMnt.JoinColumn = ItensCot_temp.ColumnNames.Empresa_temp
+                    .Joins(ItensManut.Joins.ItensCot_temp).Obra_ItensMnt.JoinColumn = ItensCot_temp.ColumnNames.Obra_temp
+                    .Joins(ItensManut.Joins.ItensCot_temp).Insumo_ItensMnt.JoinColumn = ItensCot_temp.ColumnNames.Insumo_temp
+                    .Joins(ItensManut.Joins.ItensCot_temp).NumPedido_ItensMnt.JoinColumn = ItensCot_temp.ColumnNames.NumPedido_temp
+                    .Joins(ItensManut.Joins.ItensCot_temp).ItemPed_ItensMnt.JoinColumn = ItensCot_temp.ColumnNames.ItemPed_Temp
                 End With
             Catch ex As Exception
                 Throw
@@ -97,8 +97,8 @@ Partial Public Class GerManutencaoPat
                     .Joins.Add(ItensManut.Joins.Cotacao, JoinTipo)
                     ' Links to the ItensCot_temp join rather than to ItensManut, so
                     ' ItensManut_Join_ItensCot_temp has to be applied first.
-                    .Joins(ItensManut.Joins.Cotacao).AddJoinCondition(.Joins(ItensManut.Joins.ItensCot_temp), ItensCot_temp.Parameters.Empresa_temp, WhereParameter.Operand.Equal).JoinColumn = Cotacao.Columns.Empresa_cot
-                    .Joins(ItensManut.Joins.Cotacao).AddJoinCondition(.Joins(ItensManut.Joins.ItensCot_temp), ItensCot_temp.Parameters.Cotacao_temp, WhereParameter.Operand.Equal).JoinColumn = Cotacao.Columns.Num_cot
+                    .Joins(ItensManut.Joins.Cotacao).AddJoinCondition(.Joins(ItensManut.Joins.ItensCot_temp), ItensCot_temp.Parameters.Empresa_temp, WhereParameter.Operand.Equal).JoinColumn = Cotacao.ColumnNames.Empresa_cot
+                    .Joins(ItensManut.Joins.Cotacao).AddJoinCondition(.Joins(ItensManut.Joins.ItensCot_temp), ItensCot_temp.Parameters.Cotacao_temp, WhereParameter.Operand.Equal).JoinColumn = Cotacao.ColumnNames.Num_cot
                 End With
             Catch ex As Exception
                 Throw
@@ -110,8 +110,8 @@ Partial Public Class GerManutencaoPat
                     .Joins.Add(ItensManut.Joins.Simulacoes, JoinTipo)
                     ' Reads the Cotacao join, so the ItensCot_temp and Cotacao joins must both be
                     ' added before this one.
-                    .Joins(ItensManut.Joins.Simulacoes).AddJoinCondition(.Joins(ItensManut.Joins.Cotacao), Cotacao.Parameters.Empresa_cot, WhereParameter.Operand.Equal).JoinColumn = Simulacoes.Columns.Empresa_sml
-                    .Joins(ItensManut.Joins.Simulacoes).AddJoinCondition(.Joins(ItensManut.Joins.Cotacao), Cotacao.Parameters.Num_cot, WhereParameter.Operand.Equal).JoinColumn = Simulacoes.Columns.NumCot_sml
+                    .Joins(ItensManut.Joins.Simulacoes).AddJoinCondition(.Joins(ItensManut.Joins.Cotacao), Cotacao.Parameters.Empresa_cot, WhereParameter.Operand.Equal).JoinColumn = Simulacoes.ColumnNames.Empresa_sml
+                    .Joins(ItensManut.Joins.Simulacoes).AddJoinCondition(.Joins(ItensManut.Joins.Cotacao), Cotacao.Parameters.Num_cot, WhereParameter.Operand.Equal).JoinColumn = Simulacoes.ColumnNames.NumCot_sml
                 End With
             Catch ex As Exception
                 Throw
@@ -123,9 +123,9 @@ Partial Public Class GerManutencaoPat
                     .Joins.Add(ItensManut.Joins.ItensSimulados, JoinTipo)
                     ' Depends on the Simulacoes join already being present, which in turn needs
                     ' the whole chain back to ItensCot_temp.
-                    .Joins(ItensManut.Joins.ItensSimulados).AddJoinCondition(.Joins(ItensManut.Joins.Simulacoes), Simulacoes.Parameters.Empresa_sml, WhereParameter.Operand.Equal).JoinColumn = ItensSimulados.Columns.Empresa_sim
-                    .Joins(ItensManut.Joins.ItensSimulados).AddJoinCondition(.Joins(ItensManut.Joins.Simulacoes), Simulacoes.Parameters.NumCot_sml, WhereParameter.Operand.Equal).JoinColumn = ItensSimulados.Columns.Cotacao_sim
-                    .Joins(ItensManut.Joins.ItensSimulados).AddJoinCondition(.Joins(ItensManut.Joins.Simulacoes), Simulacoes.Parameters.Numero_Sml, WhereParameter.Operand.Equal).JoinColumn = ItensSimulados.Columns.NumSimu_sim
+                    .Joins(ItensManut.Joins.ItensSimulados).AddJoinCondition(.Joins(ItensManut.Joins.Simulacoes), Simulacoes.Parameters.Empresa_sml, WhereParameter.Operand.Equal).JoinColumn = ItensSimulados.ColumnNames.Empresa_sim
+                    .Joins(ItensManut.Joins.ItensSimulados).AddJoinCondition(.Joins(ItensManut.Joins.Simulacoes), Simulacoes.Parameters.NumCot_sml, WhereParameter.Operand.Equal).JoinColumn = ItensSimulados.ColumnNames.Cotacao_sim
+                    .Joins(ItensManut.Joins.ItensSimulados).AddJoinCondition(.Joins(ItensManut.Joins.Simulacoes), Simulacoes.Parameters.Numero_Sml, WhereParameter.Operand.Equal).JoinColumn = ItensSimulados.ColumnNames.NumSimu_sim
                 End With
             Catch ex As Exception
                 Throw
@@ -137,13 +137,13 @@ Partial Public Class GerManutencaoPat
                     .Joins.Add(ItensManut.Joins.ItensSimuladosConf, JoinTipo)
                     ' Depends on the ItensSimulados join, so this is the last step of the chain
                     ' that starts at ItensManut_Join_ItensCot_temp.
-                    .Joins(ItensManut.Joins.ItensSimuladosConf).AddJoinCondition(.Joins(ItensManut.Joins.ItensSimulados), ItensSimulados.Parameters.Empresa_sim, WhereParameter.Operand.Equal).JoinColumn = ItensSimuladosConf.Columns.Empresa_Simc
-                    .Joins(ItensManut.Joins.ItensSimuladosConf).AddJoinCondition(.Joins(ItensManut.Joins.ItensSimulados), ItensSimulados.Parameters.Cotacao_sim, WhereParameter.Operand.Equal).JoinColumn = ItensSimuladosConf.Columns.Cotacao_simc
-                    .Joins(ItensManut.Joins.ItensSimuladosConf).AddJoinCondition(.Joins(ItensManut.Joins.ItensSimulados), ItensSimulados.Parameters.NumSimu_sim, WhereParameter.Operand.Equal).JoinColumn = ItensSimuladosConf.Columns.NumSimu_Simc
+                    .Joins(ItensManut.Joins.ItensSimuladosConf).AddJoinCondition(.Joins(ItensManut.Joins.ItensSimulados), ItensSimulados.Parameters.Empresa_sim, WhereParameter.Operand.Equal).JoinColumn = ItensSimuladosConf.ColumnNames.Empresa_Simc
+                    .Joins(ItensManut.Joins.ItensSimuladosConf).AddJoinCondition(.Joins(ItensManut.Joins.ItensSimulados), ItensSimulados.Parameters.Cotacao_sim, WhereParameter.Operand.Equal).JoinColumn = ItensSimuladosConf.ColumnNames.Cotacao_simc
+                    .Joins(ItensManut.Joins.ItensSimuladosConf).AddJoinCondition(.Joins(ItensManut.Joins.ItensSimulados), ItensSimulados.Parameters.NumSimu_sim, WhereParameter.Operand.Equal).JoinColumn = ItensSimuladosConf.ColumnNames.NumSimu_Simc
                     ' CodIns and CodForn are part of the key, so a confirmed row matches per
                     ' supply item and supplier within one simulation, not per simulation alone.
-                    .Joins(ItensManut.Joins.ItensSimuladosConf).AddJoinCondition(.Joins(ItensManut.Joins.ItensSimulados), ItensSimulados.Parameters.CodIns_Sim, WhereParameter.Operand.Equal).JoinColumn = ItensSimuladosConf.Columns.CodIns_Simc
-                    .Joins(ItensManut.Joins.ItensSimuladosConf).AddJoinCondition(.Joins(ItensManut.Joins.ItensSimulados), ItensSimulados.Parameters.CodForn_Sim, WhereParameter.Operand.Equal).JoinColumn = ItensSimuladosConf.Columns.CodForn_Simc
+                    .Joins(ItensManut.Joins.ItensSimuladosConf).AddJoinCondition(.Joins(ItensManut.Joins.ItensSimulados), ItensSimulados.Parameters.CodIns_Sim, WhereParameter.Operand.Equal).JoinColumn = ItensSimuladosConf.ColumnNames.CodIns_Simc
+                    .Joins(ItensManut.Joins.ItensSimuladosConf).AddJoinCondition(.Joins(ItensManut.Joins.ItensSimulados), ItensSimulados.Parameters.CodForn_Sim, WhereParameter.Operand.Equal).JoinColumn = ItensSimuladosConf.ColumnNames.CodForn_Simc
                 End With
             Catch ex As Exception
                 Throw

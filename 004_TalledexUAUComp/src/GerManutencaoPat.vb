@@ -150,7 +150,7 @@ Partial Public Class GerManutencaoPat
                 .Joins.Add("Patrimonio", JoinParameter.enumJoinType.LEFT)
                 .Joins("Patrimonio").NumPat_Mnt.JoinColumn = "Num_Pat"
                 .Joins.Add("InsumosGeral", JoinParameter.enumJoinType.LEFT)
-                .Joins("InsumosGeral").AddJoinCondition(.Joins("Patrimonio"), repManutencao.Joins("Patrimonio").Parameters.CodIns_Pat, WhereParameter.Operand.Equal).JoinColumn = "Cod_ins"
+                .Joins("InsumosGeral").AddJoinCondition(.Joins("Patrimonio"), Patrimonio.Parameters.CodIns_Pat, WhereParameter.Operand.Equal).JoinColumn = "Cod_ins"
             End With
 
         Catch ex As Exception

@@ -329,7 +329,7 @@ Partial Public Class GerObras
 
             rpsObras.Joins.Add(Repositorio.Pessoas.Pessoas.ToString(), enumJoinType.Join)
 
-            Dim joinPessoas As Talledex.UAU.DAL.JoinParameter = rpsObras.Joins(Repositorio.Pessoas.Pessoas.ToString()).AddJoinCondition(rpsObras.Joins(Repositorio.Contratos.TablesNames.Contratos), Repositorio.Contratos.Parameters.CodPes_cont, WhereParameter.Operand.Equal)
+            Dim joinPessoas As Talledex.UAU.DAL.JoinCondition = rpsObras.Joins(Repositorio.Pessoas.Pessoas.ToString()).AddJoinCondition(rpsObras.Joins(Repositorio.Contratos.TablesNames.Contratos), Repositorio.Contratos.Parameters.CodPes_cont, WhereParameter.Operand.Equal)
             joinPessoas.JoinColumn = Repositorio.Pessoas.ColumnNames.Cod_pes
 
             rpsObras.Query.AddResultColumn(Repositorio.Pessoas.ColumnNames.Nome_pes)

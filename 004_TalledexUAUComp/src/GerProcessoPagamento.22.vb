@@ -24,10 +24,10 @@ Partial Public Class GerProcessoPagamento
 
             compGer = New GerPlanejamento()
             For Each infoCompCorrente In processoNovo.ListaItensProcesso
-                ' Every item of the new process needs an item with the same InsumoProc_Item in the
+                ' Every item of the new process needs an item with the same CodInsProc_Item in the
                 ' original. Otherwise Find returns Nothing and the next line throws. The other
                 ' Copiar methods below have the same requirement.
-                infoItemProc = ProcessoOriginal.ListaItensProcesso.Find(Function(c) c.Itens_proc.InsumoProc_Item = infoCompCorrente.Itens_proc.InsumoProc_Item)
+                infoItemProc = ProcessoOriginal.ListaItensProcesso.Find(Function(c) c.Itens_proc.CodInsProc_Item = infoCompCorrente.Itens_proc.CodInsProc_Item)
                 infoCompCorrente.ListaItemProcSi.AddRange(infoItemProc.ListaItemProcSi)
                 qtdeOriginal = infoItemProc.Itens_proc.QtdeProc_Item + infoCompCorrente.Itens_proc.QtdeProc_Item
                 ' Share of the pre-split quantity that stays with the original item. The two item
@@ -115,7 +115,7 @@ Partial Public Class GerProcessoPagamento
         Dim infoAdContSiNovo As New AdContSiInfo
         Try
             For Each infoCompCorrente In processoNovo.ListaItensProcesso
-                infoItemProc = ProcessoOriginal.ListaItensProcesso.Find(Function(c) c.Itens_proc.InsumoProc_Item = infoCompCorrente.Itens_proc.InsumoProc_Item)
+                infoItemProc = ProcessoOriginal.ListaItensProcesso.Find(Function(c) c.Itens_proc.CodInsProc_Item = infoCompCorrente.Itens_proc.CodInsProc_Item)
                 ' Advance records are carried over unchanged, with no split. The new item ends
                 ' with its own earlier records followed by the original's.
                 infoCompCorrente.ListaAdContSi.AddRange(infoItemProc.ListaAdContSi)
@@ -143,7 +143,7 @@ Partial Public Class GerProcessoPagamento
             Dim infoFEstoqueNovo As New FEstoqueInfo
             Dim qtdeUtilizada As Double = 0
             For Each infoCompCorrente In processoNovo.ListaItensProcesso
-                infoItemProc = ProcessoOriginal.ListaItensProcesso.Find(Function(c) c.Itens_proc.InsumoProc_Item = infoCompCorrente.Itens_proc.InsumoProc_Item)
+                infoItemProc = ProcessoOriginal.ListaItensProcesso.Find(Function(c) c.Itens_proc.CodInsProc_Item = infoCompCorrente.Itens_proc.CodInsProc_Item)
                 ' Records already on the new item come first, ahead of the original's.
                 infoCompCorrente.ListaFEstoque.AddRange(infoItemProc.ListaFEstoque)
                 listaInfoFEstoque = New List(Of FEstoqueInfo)
@@ -199,7 +199,7 @@ Partial Public Class GerProcessoPagamento
                 For Each infoFEstoque In infoCompCorrente.ListaFEstoque
                     If infoFEstoque.Status_Est = 0 Then
                         qtdeUtilizada = infoFEstoque.Qtde_Est
-                        infoItemProc = ProcessoOriginal.ListaItensProcesso.Find(Function(c) c.Itens_proc.InsumoProc_Item = infoCompCorrente.Itens_proc.InsumoProc_Item)
+                        infoItemProc = ProcessoOriginal.ListaItensProcesso.Find(Function(c) c.Itens_proc.CodInsProc_Item = infoCompCorrente.Itens_proc.CodInsProc_Item)
                         infoCompCorrente.ListaEntrada.AddRange(infoItemProc.ListaEntrada)
 
                         ' Receipts are consumed in order, the same way as stock, up to that stock
@@ -249,7 +249,7 @@ Partial Public Class GerProcessoPagamento
                 listaInfoHistoricoEntrega = New List(Of HistoricoEntregaInfo)
                 For Each infoFEstoque In infoCompCorrente.ListaFEstoque
                     If infoFEstoque.Status_Est = 0 Then
-                        infoItemProc = ProcessoOriginal.ListaItensProcesso.Find(Function(c) c.Itens_proc.InsumoProc_Item = infoCompCorrente.Itens_proc.InsumoProc_Item)
+                        infoItemProc = ProcessoOriginal.ListaItensProcesso.Find(Function(c) c.Itens_proc.CodInsProc_Item = infoCompCorrente.Itens_proc.CodInsProc_Item)
                         infoCompCorrente.ListaHistoricoEntrega.AddRange(infoItemProc.ListaHistoricoEntrega)
 
                         For Each infoHistoricoEntrega In infoCompCorrente.ListaHistoricoEntrega
@@ -292,7 +292,7 @@ Partial Public Class GerProcessoPagamento
                 listaInfoLocalInsEstoque = New List(Of LocalInsEstoqueInfo)
                 For Each infoFEstoque In infoCompCorrente.ListaFEstoque
                     If infoFEstoque.Status_Est = 0 Then
-                        infoItemProc = ProcessoOriginal.ListaItensProcesso.Find(Function(c) c.Itens_proc.InsumoProc_Item = infoCompCorrente.Itens_proc.InsumoProc_Item)
+                        infoItemProc = ProcessoOriginal.ListaItensProcesso.Find(Function(c) c.Itens_proc.CodInsProc_Item = infoCompCorrente.Itens_proc.CodInsProc_Item)
                         infoCompCorrente.ListaLocalInsEstoque.AddRange(infoItemProc.ListaLocalInsEstoque)
                         qtdeUtilizada = infoFEstoque.Qtde_Est
                         For Each infoLocalInsEstoque In infoCompCorrente.ListaLocalInsEstoque

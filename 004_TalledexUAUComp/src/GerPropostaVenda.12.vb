@@ -159,12 +159,12 @@ Partial Public Class GerPropostaVenda
             GerPropostaItens.Joins("UnidadePer").Empresa_pit.JoinColumn = UnidadePerColumn.Empresa_unid.ToString
             GerPropostaItens.Joins("UnidadePer").Prod_pit.JoinColumn = UnidadePerColumn.Prod_unid.ToString
             GerPropostaItens.Joins("UnidadePer").NumPer_pit.JoinColumn = UnidadePerColumn.NumPer_unid.ToString
-            GerPropostaItens.Joins("UnidadePer").AddResultColumnFromJoinedTable(UnidadePerColumn.Identificador_unid.ToString)
-            GerPropostaItens.Joins("UnidadePer").AddResultColumnFromJoinedTable(UnidadePerColumn.Vendido_unid.ToString)
-            GerPropostaItens.Joins("UnidadePer").AddResultColumnFromJoinedTable(UnidadePerColumn.Codigo_Unid.ToString)
-            GerPropostaItens.Joins("UnidadePer").AddResultColumnFromJoinedTable(UnidadePerColumn.PorcentPr_Unid.ToString)
-            GerPropostaItens.Joins("UnidadePer").AddResultColumnFromJoinedTable(UnidadePerColumn.FracaoIdeal_unid.ToString)
-            GerPropostaItens.Joins("UnidadePer").AddResultColumnFromJoinedTable(UnidadePerColumn.Qtde_unid.ToString)
+            GerPropostaItens.Joins("UnidadePer").AddResultColumn(UnidadePerColumn.Identificador_unid.ToString)
+            GerPropostaItens.Joins("UnidadePer").AddResultColumn(UnidadePerColumn.Vendido_unid.ToString)
+            GerPropostaItens.Joins("UnidadePer").AddResultColumn(UnidadePerColumn.Codigo_Unid.ToString)
+            GerPropostaItens.Joins("UnidadePer").AddResultColumn(UnidadePerColumn.PorcentPr_Unid.ToString)
+            GerPropostaItens.Joins("UnidadePer").AddResultColumn(UnidadePerColumn.FracaoIdeal_unid.ToString)
+            GerPropostaItens.Joins("UnidadePer").AddResultColumn(UnidadePerColumn.Qtde_unid.ToString)
 
             ' Same status mapping as in ConsultarPropostaItensEmpObras. It also depends on the
             ' UnidadeDetalhe alias joined below, and the two copies must be changed together.
@@ -189,7 +189,7 @@ Partial Public Class GerPropostaVenda
             ' In this listing, items whose product has no PrdSrv row are left out.
             GerPropostaItens.Joins.Add("PrdSrv", JoinParameter.enumJoinType.Inner)
             GerPropostaItens.Joins("PrdSrv").Prod_pit.JoinColumn = PrdSrvColumn.NumProd_psc.ToString
-            GerPropostaItens.Joins("PrdSrv").AddResultColumnFromJoinedTable(PrdSrvColumn.Descricao_psc.ToString)
+            GerPropostaItens.Joins("PrdSrv").AddResultColumn(PrdSrvColumn.Descricao_psc.ToString)
 
             GerPropostaItens.Joins.Add("PropostaVenda", JoinParameter.enumJoinType.Inner)
             GerPropostaItens.Joins("PropostaVenda").NumProp_pit.JoinColumn = PropostaVendaColumn.NumProp_pven.ToString
@@ -200,8 +200,8 @@ Partial Public Class GerPropostaVenda
             GerPropostaItens.Joins("PlanProd").AddJoinCondition(GerPropostaItens.Joins("PropostaVenda"), PropostaVenda.Parameters.Obra_pven, WhereParameter.Operand.Equal).JoinColumn = PlanProdColumn.Obra_ppl.ToString
             GerPropostaItens.Joins("PlanProd").Prod_pit.JoinColumn = PlanProdColumn.Prod_ppl.ToString
             GerPropostaItens.Joins("PlanProd").Contrato_pit.JoinColumn = PlanProdColumn.Contrato_ppl.ToString
-            GerPropostaItens.Joins("PlanProd").AddResultColumnFromJoinedTable(PlanProdColumn.Controle_ppl.ToString)
-            GerPropostaItens.Joins("PlanProd").AddResultColumnFromJoinedTable(PlanProdColumn.PorcentComissao_ppl.ToString)
+            GerPropostaItens.Joins("PlanProd").AddResultColumn(PlanProdColumn.Controle_ppl.ToString)
+            GerPropostaItens.Joins("PlanProd").AddResultColumn(PlanProdColumn.PorcentComissao_ppl.ToString)
 
             GerPropostaItens.Query.AddResultColumn(PropostaItensColumn.Empresa_pit.ToString())
             GerPropostaItens.Query.AddResultColumn(PropostaItensColumn.NumProp_pit.ToString())

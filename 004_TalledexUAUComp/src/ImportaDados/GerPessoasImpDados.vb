@@ -423,7 +423,7 @@ Public Class GerPessoasImpDados
     '''  Verifica se o conteúdo a ser gravado no banco está de acordo
     '''  com as definições do mesmo.
     ''' </summary>
-    Private Function CamposPessoasValidos(ByVal numLinha As Int16, ByVal pes As Talledex.UAU.Repositorio.Pessoa) As System.Text.StringBuilder
+    Private Function CamposPessoasValidos(ByVal numLinha As Int16, ByVal pes As Talledex.UAU.Comp.ImportaDados.Pessoa) As System.Text.StringBuilder
         ' Returns one message block for each failing field, plus the CPF/CNPJ and CEI checks. An
         ' empty builder means the person's main data passed.
         Dim campos As New GerPessoasImpDados.Campos()
@@ -2038,7 +2038,7 @@ Public Class GerPessoasImpDados
     '''  Verifica se o conteúdo a ser gravado no banco está de acordo
     '''  com as definições do mesmo.
     ''' </summary>
-    Private Function CamposPessoasFisicaValidos(ByVal numLinha As Int16, ByVal pesFis As Talledex.UAU.Repositorio.Pessoa) As System.Text.StringBuilder
+    Private Function CamposPessoasFisicaValidos(ByVal numLinha As Int16, ByVal pesFis As Talledex.UAU.Comp.ImportaDados.Pessoa) As System.Text.StringBuilder
         ' Format checks come first, then database lookups of UF, nationality, UF of birth, city
         ' and profession.
         Dim Lista As New Campos
@@ -2236,7 +2236,7 @@ Public Class GerPessoasImpDados
     '''  Verifica se o conteúdo a ser gravado no banco está de acordo
     '''  com as definições do mesmo.
     ''' </summary>
-    Private Function CamposPessoasEnderecoValidos(ByVal numLinha As Int16, ByVal pesEnd As Talledex.UAU.Repositorio.Pessoa, ByVal tipoEndereco As Talledex.UAU.Repositorio.Enumeradores.TipoEnderecoPessoa) As System.Text.StringBuilder
+    Private Function CamposPessoasEnderecoValidos(ByVal numLinha As Int16, ByVal pesEnd As Talledex.UAU.Comp.ImportaDados.Pessoa, ByVal tipoEndereco As Talledex.UAU.Comp.Enumeradores.TipoEnderecoPessoa) As System.Text.StringBuilder
         ' Runs the format checks of one address type. When they pass, it also adjusts the
         ' comercial company code.
         Dim Lista As New Campos
@@ -2324,7 +2324,7 @@ Public Class GerPessoasImpDados
     '''  Verifica se o conteúdo a ser gravado no banco está de acordo
     '''  com as definições do mesmo.
     ''' </summary>
-    Private Function CamposPessoasVendaValidos(ByVal numLinha As Int16, ByVal pesVenda As Talledex.UAU.Repositorio.Pessoa) As System.Text.StringBuilder
+    Private Function CamposPessoasVendaValidos(ByVal numLinha As Int16, ByVal pesVenda As Talledex.UAU.Comp.ImportaDados.Pessoa) As System.Text.StringBuilder
         Dim Lista As New GerPessoasImpDados.Campos
         Dim mensagem_erro As New System.Text.StringBuilder
         Dim Pessoas As New Repositorio.GerPessoas
@@ -2602,7 +2602,7 @@ Public Class GerPessoasImpDados
     '''  Verifica se o conteúdo a ser gravado no banco está de acordo
     '''  com as definições do mesmo.
     ''' </summary>
-    Private Function CamposPessoasJuridicaValidos(ByVal numLinha As Int16, ByVal pesJur As Talledex.UAU.Repositorio.Pessoa) As System.Text.StringBuilder
+    Private Function CamposPessoasJuridicaValidos(ByVal numLinha As Int16, ByVal pesJur As Talledex.UAU.Comp.ImportaDados.Pessoa) As System.Text.StringBuilder
         Dim Lista As New Campos
         Dim mensagem_erro As New System.Text.StringBuilder
         Dim Pessoas As New GerPessoas
@@ -2912,7 +2912,7 @@ Public Class GerPessoasImpDados
     ''' Define a lista de pessoa com os campos inicias primeira aba.
     ''' </summary>
     ''' <returns>Um objeto do tipo GerPessoasImpDados.Campos</returns>
-    Private Function ListaDeCamposImportPessoaEndereco(ByVal pes As Pessoa, ByVal tipoEndereco As Talledex.UAU.Repositorio.Enumeradores.TipoEnderecoPessoa) As GerPessoasImpDados.Campos
+    Private Function ListaDeCamposImportPessoaEndereco(ByVal pes As Pessoa, ByVal tipoEndereco As Talledex.UAU.Comp.Enumeradores.TipoEnderecoPessoa) As GerPessoasImpDados.Campos
         Dim Lista As New GerPessoasImpDados.Campos()
 
         Try
@@ -3085,7 +3085,7 @@ Public Class GerPessoasImpDados
     Private Function ConvertePessoasXSDemPessoa(ByVal tcPes As tcPessoa) As Pessoa
         ' Maps one XML person to the import model, trimming text and passing most of it through
         ' TrocarCaracteresEspeciais. Absent elements leave the target properties as they are.
-        Dim PessoaImp As Talledex.UAU.Repositorio.Pessoa = New Pessoa()
+        Dim PessoaImp As Talledex.UAU.Comp.ImportaDados.Pessoa = New Pessoa()
         Dim PesTelImpDados As PesTelImpDados = New PesTelImpDados()
         Dim TelPesImp As TelefonePessoa
 
