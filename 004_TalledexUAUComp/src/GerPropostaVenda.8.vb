@@ -233,7 +233,7 @@ Partial Public Class GerPropostaVenda
                 .Joins.Add("PropostaRecebePgtoDiv", JoinParameter.enumJoinType.INNER)
                 .Joins("PropostaRecebePgtoDiv").Num_ppr.JoinColumn = Repositorio._PropostaRecebePgtoDiv.ColumnNames.NumPpr_rpd
                 .Joins.Add("TipoVenc", JoinParameter.enumJoinType.INNER)
-                .Joins("TipoVenc").AddJoinCondition(.Joins("PropostaParcela"), Repositorio._PropostaParcela.Parameters.CodTv_ppar, WhereParameter.Operand.Equal).JoinColumn = Repositorio._TipoVencimento.ColumnNames.Cod_tv
+                .Joins("TipoVenc").AddJoinCondition(.Joins("PropostaParcela"), Repositorio._PropostaParcela.Parameters.CodTv_ppar, WhereParameter.Operand.Equal).JoinColumn = Repositorio._TipoVenc.ColumnNames.Cod_tv
                 .Joins.Add("Indices", JoinParameter.enumJoinType.INNER)
                 .Joins("Indices").AddJoinCondition(.Joins("PropostaParcela"), Repositorio._PropostaParcela.Parameters.CodIdx_ppar, WhereParameter.Operand.Equal).JoinColumn = Repositorio._Indices.ColumnNames.Cod_idx
                 .Joins.Add("PropostaVenda", JoinParameter.enumJoinType.INNER)
@@ -246,7 +246,7 @@ Partial Public Class GerPropostaVenda
                 .Joins.Add("Pessoas", JoinParameter.enumJoinType.INNER)
                 .Joins("Pessoas").AddJoinCondition(.Joins("Prospect"), Repositorio._Prospect.Parameters.CodPes_ppt, WhereParameter.Operand.Equal).JoinColumn = Repositorio._Pessoas.ColumnNames.Cod_pes
                 .Joins.Add("PropostaClientes", JoinParameter.enumJoinType.LEFT)
-                .Joins("PropostaClientes").AddJoinCondition(.Joins("PropostaVenda"), Repositorio._PropostaVenda.Parameters.NumProp_pven, WhereParameter.Operand.Equal).JoinColumn = Repositorio._PropostaCliente.ColumnNames.NumProp_pcli
+                .Joins("PropostaClientes").AddJoinCondition(.Joins("PropostaVenda"), Repositorio._PropostaVenda.Parameters.NumProp_pven, WhereParameter.Operand.Equal).JoinColumn = Repositorio._PropostaClientes.ColumnNames.NumProp_pcli
                 .Joins.Add("PesVenda", JoinParameter.enumJoinType.LEFT)
                 .Joins("PesVenda").AddJoinCondition(.Joins("Pessoas"), Repositorio._Pessoas.Parameters.Cod_pes, WhereParameter.Operand.Equal).JoinColumn = Repositorio._PesVenda.ColumnNames.CodPes_pven
                 ' Aliased as ParamCobBoletoAvulso so this join, keyed on the works'
@@ -282,7 +282,7 @@ Partial Public Class GerPropostaVenda
                 End If
                 ' Joined on the instalment type only.
                 .Joins.Add("Parcelas", JoinParameter.enumJoinType.INNER)
-                .Joins("Parcelas").AddJoinCondition(.Joins("PropostaParcela"), Repositorio._PropostaParcela.Parameters.Tipo_pPar, WhereParameter.Operand.Equal).JoinColumn = Repositorio._Parcela.ColumnNames.Tipo_par
+                .Joins("Parcelas").AddJoinCondition(.Joins("PropostaParcela"), Repositorio._PropostaParcela.Parameters.Tipo_pPar, WhereParameter.Operand.Equal).JoinColumn = Repositorio._Parcelas.ColumnNames.Tipo_par
                 ' numeroProposta is an Integer. It is written into the SQL as a literal instead of
                 ' a bound parameter.
                 .Where.NumProp_ppr.Operator = WhereParameter.Operand.Equal
