@@ -952,6 +952,11 @@ Namespace UAU.DAL
             Return item
         End Function
 
+        ''' <summary>The same, for callers that hold the type as a value: a new object of that type.</summary>
+        Public Function GetInfoDataCOM(ByVal type As Type) As Object
+            Return GetToItem(Of Object)(Activator.CreateInstance(type))
+        End Function
+
         Public Function GetToItem(Of T)(ByVal row As DataRow, Optional ByVal item As T = Nothing) As T Implements IBusinessEntity.GetToItem
             If item Is Nothing Then item = Activator.CreateInstance(Of T)()
             For Each col As DataColumn In row.Table.Columns
