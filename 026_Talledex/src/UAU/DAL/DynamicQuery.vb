@@ -451,6 +451,15 @@ Namespace UAU.DAL
             Return sql.ToString()
         End Function
 
+        ''' <summary>Each value of a comma-separated list, as ValueText writes it.</summary>
+        Private Function ListValueTexts(ByVal wp As WhereParameter, ByVal params As List(Of UAUADODB.Parameter)) As List(Of String)
+            Dim names As New List(Of String)
+            For Each v As Object In ListValues(wp.Value)
+                names.Add(ValueText(wp, v, params))
+            Next
+            Return names
+        End Function
+
         ''' <summary>
         ''' One comparison. A value is sent as a parameter named after the filter's parameter, or
         ''' written as it is when UseParameter is False.
@@ -466,18 +475,11 @@ Namespace UAU.DAL
                 Case WhereParameter.Operand.In_, WhereParameter.Operand.NotIn
                     Dim op As String = If(wp.Operator = WhereParameter.Operand.NotIn, " NOT IN (", " IN (")
                     If Not wp.UseParameter Then Return column & op & CStr(wp.Value) & ")"
-                    Dim names As New List(Of String)
-                    For Each v As Object In ListValues(wp.Value)
-                        names.Add(ValueText(wp, v, params))
-                    Next
-                    Return column & op & String.Join(", ", names) & ")"
+                    Return column & op & String.Join(", ", ListValueTexts(wp, params)) & ")"
                 Case WhereParameter.Operand.Any_LIKE
-                    Dim patterns As New List(Of String)
-                    For Each v As Object In ListValues(wp.Value)
-                        patterns.Add(column & " LIKE " & ValueText(wp, v, params))
-                    Next
+                    Dim patterns As List(Of String) = ListValueTexts(wp, params)
                     If patterns.Count = 0 Then Return "1 = 0"
-                    Return "(" & String.Join(" OR ", patterns) & ")"
+                    Return "(" & column & " LIKE " & String.Join(" OR " & column & " LIKE ", patterns) & ")"
                 Case WhereParameter.Operand.LikeStart
                     If Not wp.UseParameter Then Return column & " LIKE " & CStr(wp.Value) & " + '%'"
                     Return column & " LIKE " & ValueText(wp, CStr(wp.Value) & "%", params)
@@ -489,10 +491,7 @@ Namespace UAU.DAL
                         Return column & " LIKE " & ValueText(wp, "%" & CStr(wp.Value) & "%", params)
                     End If
                     If Not wp.UseParameter Then Return column & " IN (" & CStr(wp.Value) & ")"
-                    Dim names As New List(Of String)
-                    For Each v As Object In ListValues(wp.Value)
-                        names.Add(ValueText(wp, v, params))
-                    Next
+                    Dim names As List(Of String) = ListValueTexts(wp, params)
                     If names.Count = 0 Then Return "1 = 0"
                     Return column & " IN (" & String.Join(", ", names) & ")"
                 Case WhereParameter.Operand.IsNullOrEqual
