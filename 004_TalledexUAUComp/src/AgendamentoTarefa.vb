@@ -290,6 +290,14 @@ Public Class Enumeradores
         InicioMes
         FinalMes
     End Enum
+
+    ''' <summary>
+    ''' Which total a discount query returns, as the Modo_acd it filters (1 = discount linked to
+    ''' another process).
+    ''' </summary>
+    Enum TipoDadosRetorno
+        ValorProcessoDescontoVinculado = 1
+    End Enum
 #End Region
 
 #Region "Tipo Validacao Documento"

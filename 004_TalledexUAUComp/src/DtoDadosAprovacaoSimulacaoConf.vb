@@ -10,6 +10,16 @@ Imports Talledex.UAU.Repositorio
 <System.Runtime.InteropServices.ClassInterface(System.Runtime.InteropServices.ClassInterfaceType.AutoDual)>
 Public Class DtoDadosAprovacaoSimulacaoConf : Inherits DtoAprovacao : Implements IDisposable
 
+    ''' <summary>TipoDoProcesso of the quotation confirmation: 6 (EnTipoAprovacao.ConfirmacaoCotacao).</summary>
+    Public Enum TipoDeProcessoDaEstruturaDeAprovacao
+        SMLACONF = EnTipoAprovacao.ConfirmacaoCotacao
+    End Enum
+
+    ''' <summary>EstruturaAprovacao of the quotation confirmation: 5 (EnTipoAprovacaoDepto.ConfirmacaoCotacao).</summary>
+    Public Enum EstrutAprov
+        CONFAMENTO = EnTipoAprovacaoDepto.ConfirmacaoCotacao
+    End Enum
+
     Private _NumeroSimulacao As Integer
     Private _NumeroCotacao As Integer
     Private _ValorSimulacaoCompra As Double

@@ -12,6 +12,17 @@ Public Class FormasPagamento
     Private _tipoFormaPagamento As Byte
     Private _habilitarTipoRiscoSacado As Boolean
 
+    ''' <summary>
+    ''' Bill payment form codes of the catalogue below: 30 titles of the bank (275, 291, 356, 389
+    ''' and most others), 31 titles of other banks (the one both 21 and 745 have), 4 the
+    ''' compensable title of bank 453.
+    ''' </summary>
+    Public Enum CodigoFormaPagamentoEletronico
+        BoletoBradesco = 4
+        BoletoSantander_ItauAntigo_CEF = 30
+        BoletoBB = 31
+    End Enum
+
 #Region " Propriedades da Interface "
     ''' <summary>
     ''' Numeric bank code. The catalogue assigns it from strings such as "246", which relies on

@@ -104,7 +104,7 @@ Public Class GerComentFornCot
                 .Joins("SimulacoesConf").Empresa_cfc.JoinColumn = "Empresa_Smlc"
                 .Joins("SimulacoesConf").NumCot_cfc.JoinColumn = "Numcot_Smlc"
 
-                .Joins.Add("Simulacoes", UAUADODB.JoinType.Inner)
+                .Joins.Add("Simulacoes", JoinParameter.enumJoinType.Inner)
                 .Joins("Simulacoes").AddJoinCondition(.Joins("SimulacoesConf"), SimulacoesConf.ColumnNames.Empresa_Smlc).JoinColumn = Simulacoes.ColumnNames.Empresa_sml
                 .Joins("Simulacoes").AddJoinCondition(.Joins("SimulacoesConf"), SimulacoesConf.ColumnNames.Numero_Smlc).JoinColumn = Simulacoes.ColumnNames.Numero_Sml
                 .Joins("Simulacoes").AddJoinCondition(.Joins("SimulacoesConf"), SimulacoesConf.ColumnNames.Numcot_Smlc).JoinColumn = Simulacoes.ColumnNames.NumCot_sml
@@ -260,7 +260,7 @@ Public Class GerComentFornCot
 
             ' Both checks treat an empty date as no date and store it as null.
             If (infoComent.DtVencIni_cfc = Date.MinValue OrElse infoComent.DtVencIni_cfc = "#12:00:00 AM#") Then
-                infoComent.SetColumnNull(ComentFornCotInfo.ColumnNames.DtVencIni_cfc)
+                infoComent.SetColumnNull(infoComent.ColumnNames.DtVencIni_cfc)
             End If
             ' A missing initial due day is saved as 0 rather than null.
             If (infoComent.IsColumnNull(infoComent.ColumnNames().DiaIniVenc_cfc)) Then

@@ -97,11 +97,51 @@ Public Class GerContratos
         Return objContratoPl
     End Function
 
+    ''' <summary>
+    ''' The planning links of the contract made item by item (ItensContPl rows whose ContratoServ_icp is the contract).
+    ''' </summary>
+    Public Function ConsultarVinculoContratoPorItemAoPlanejamentoPorContrato(ByVal empresa As Short, ByVal obra As String, ByVal contrato As Integer) As ItensContPl
+        Dim objItensContPl As New ItensContPl
+        With objItensContPl.Where
+            .Empresa_icp.Value = empresa
+            .Obra_icp.Value = obra
+            .ContratoServ_icp.Value = contrato
+        End With
+        objItensContPl.Query.Load("AND")
+        Return objItensContPl
+    End Function
+
     Public Function ConsultarContratoPlPorChave(ByVal empresa As Short, ByVal obra As String, ByVal numContrato As Integer, ByVal produto As Integer,
                                                 ByVal contratoPl As Integer, ByVal item As String, ByVal servico As String, ByVal insumo As String) As ContratoPl
         Dim objContratoPl As New ContratoPl
         objContratoPl.LoadByPrimaryKey(numContrato, contratoPl, empresa, insumo, item, obra, produto, servico)
         Return objContratoPl
+    End Function
+
+    ''' <summary>
+    ''' The planned amount linked to contracts (sum of ValorVinc_ContPl) of one planning entry, only
+    ''' of the contract numContratoVinc when it is above 0; 0 when none.
+    ''' </summary>
+    Public Function BuscarVerbaEmContrato(ByVal empresa As Short, ByVal obra As String, ByVal servico As String, ByVal insumo As String,
+                                          ByVal item As String, ByVal contrato As Integer, ByVal produto As Integer, ByVal numContratoVinc As Integer) As Double
+        Dim objContratoPl As New ContratoPl
+        Dim params As New System.Collections.Specialized.ListDictionary
+        Dim sql As String = "SELECT COALESCE(SUM(ValorVinc_ContPl), 0) AS Total FROM ContratoPl " &
+                            "WHERE Empresa_ContPl = @Empresa_ContPl AND Obra_ContPl = @Obra_ContPl AND Serv_ContPl = @Serv_ContPl AND Ins_ContPl = @Ins_ContPl " &
+                            "AND Item_ContPl = @Item_ContPl AND Contrato_ContPl = @Contrato_ContPl AND Produto_ContPl = @Produto_ContPl"
+        params.Add(ContratoPl.Parameters.Empresa_ContPl, empresa)
+        params.Add(ContratoPl.Parameters.Obra_ContPl, obra)
+        params.Add(ContratoPl.Parameters.Serv_ContPl, servico)
+        params.Add(ContratoPl.Parameters.Ins_ContPl, insumo)
+        params.Add(ContratoPl.Parameters.Item_ContPl, item)
+        params.Add(ContratoPl.Parameters.Contrato_ContPl, contrato)
+        params.Add(ContratoPl.Parameters.Produto_ContPl, produto)
+        If numContratoVinc > 0 Then
+            sql &= " AND CodCont_ContPl = @CodCont_ContPl"
+            params.Add(ContratoPl.Parameters.CodCont_ContPl, numContratoVinc)
+        End If
+        objContratoPl.LoadFromSql(sql, params)
+        Return CDbl(objContratoPl.GetColumn("Total"))
     End Function
 
     Public Sub GravarAdContSi(ByVal adContSi As AdContSiInfo)

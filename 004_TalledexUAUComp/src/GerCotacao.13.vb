@@ -398,8 +398,8 @@ Partial Public Class GerCotacao
                 If num_CotacaoGeral > 0 Then
                     .Where.NumCotG_cot.Value = num_CotacaoGeral
                 Else
-                    .Query.AddWhereParemeter(WhereParameter.Conj.AND_, "(Empresa_ItCotMeta)", SqlDbType.Int, , empresa)
-                    .Query.AddWhereParemeter(WhereParameter.Conj.AND_, "(NumCot_ItCotMeta)", SqlDbType.Int, , num_cotacao)
+                    .Query.AddWhereParemeter(WhereParameter.Conj.AND_, "(Empresa_ItCotMeta)", SqlDbType.Int, WhereParameter.Operand.Equal, empresa)
+                    .Query.AddWhereParemeter(WhereParameter.Conj.AND_, "(NumCot_ItCotMeta)", SqlDbType.Int, WhereParameter.Operand.Equal, num_cotacao)
                 End If
 
                 .Query.Load()
@@ -431,7 +431,7 @@ Partial Public Class GerCotacao
 
                 ' There is no quote filter, so this reports whether any quote at all is joined
                 ' to a target price of the given type.
-                .Query.AddWhereParemeter(WhereParameter.Conj.AND_, "(TipoPM_PrecoMeta)", SqlDbType.Bit, , tipoPrecoMeta)
+                .Query.AddWhereParemeter(WhereParameter.Conj.AND_, "(TipoPM_PrecoMeta)", SqlDbType.Bit, WhereParameter.Operand.Equal, tipoPrecoMeta)
 
                 .Query.Load()
                 If .DefaultView.RecordCount > 0 Then

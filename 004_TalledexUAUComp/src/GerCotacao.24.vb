@@ -168,7 +168,7 @@ Partial Public Class GerCotacao
             ' over the CNPJ. CNPJFornecedor must not be Nothing, because Trim is called on it.
             ' With a code of 0 and a blank CNPJ, 0 goes on to validation.
             If CNPJFornecedor.Trim <> "" AndAlso codFornecedor = 0 Then
-                objPessoa = gerPessoa.ConsultarPessoasPorCpfCnpjCodigo(CNPJFornecedor)
+                objPessoa = gerPessoa.ConsultarPessoasPorCpfCnpjCodigo(CNPJFornecedor, Nothing)
                 If objPessoa.RowCount = 0 Then
                     resultado.Mensagem = "Não existe fornecedor cadastrado para o CNPJ informado."
                     Return resultado

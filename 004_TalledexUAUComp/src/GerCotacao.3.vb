@@ -79,7 +79,7 @@ Partial Public Class GerCotacao
 
                 For Each Itens As GerItensCotacao.InfoItensCotServ_temp In fltitens
                     piPedido = InfoPed.Pedido
-                    piPedido.Tipo_ped = Repositorio.TipoPedido.Requisicao
+                    piPedido.Tipo_ped = GerPedidos.EnumTipoPedido.Requisicao
 
                     ' The key joins agreement number and freight type as text, e.g. agreement 12
                     ' with type 1 gives "121". A new order and requisition are created only when
@@ -97,7 +97,7 @@ Partial Public Class GerCotacao
                         objRequisicaoInfo.NumPed_ReqComp = NumPedido
                         objRequisicaoInfo.Estagio_ReqComp = Repositorio.EstagioRequisicaoCompra.Cotacao
                         objRequisicaoInfo.Confirmada_ReqComp = Requisicao.NaoConfirmada
-                        objRequisicaoInfo.Tipo_ReqComp = Repositorio.TipoRequisicaoCompra.ServicoFrete
+                        objRequisicaoInfo.Tipo_ReqComp = Aprovacao.Enumeradores.TipoRequisicaoCompra.ServicoFrete
                         objRequisicaoInfo.Origem_ReqComp = Requisicao.Geracao
                         GerRC.InserirRequisicaoCompra(objRequisicaoInfo)
 
@@ -173,7 +173,7 @@ Partial Public Class GerCotacao
                             listaVinc = listaVinculosSel
                             listaVinc = (From item In listaVinc
                                          Where item.Empresa_PedSi = Itens.ItensCotServTemp.Empresa_ServTemp And
-                                             item.ServTemp_PedSi Like Itens.ItensCotServTemp.Serv_ServTemp
+                                             item.Servico_pedsi Like Itens.ItensCotServTemp.Serv_ServTemp
                                          Select item).ToList()
                         End If
 

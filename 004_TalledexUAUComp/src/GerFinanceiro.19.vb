@@ -177,10 +177,10 @@ Partial Public Class GerFinanceiro
             ' If the sum of every entry of this operation type equals valor, all of them are
             ' consumed together. For example, entries of 100 and 50 with valor 150 removes both,
             ' while valor 50 removes only the 50 entry. The Double values are compared exactly.
-            If (listaJurosDeObra.ListaInfo.Where(Function(x) x.TipoOperacao_es = tipoOperacao).Sum(Function(x) x.Valor_es) = valor) Then
+            If (listaJurosDeObra.ListaInfo.Where(Function(x) x.EntSai_es = tipoOperacao).Sum(Function(x) x.Valor_es) = valor) Then
 
                 ' ToList builds the full set of matches before any of them is removed.
-                lista = listaJurosDeObra.ListaInfo.Where(Function(x) x.TipoOperacao_es = tipoOperacao).ToList
+                lista = listaJurosDeObra.ListaInfo.Where(Function(x) x.EntSai_es = tipoOperacao).ToList
 
                 For Each item In lista
                     listaJurosDeObra.RemoverEntSaiEmpAp(item)
@@ -190,7 +190,7 @@ Partial Public Class GerFinanceiro
             Else
                 ' Only the first single entry with exactly this value is consumed, so equal
                 ' duplicates are matched one call at a time.
-                juroObras = listaJurosDeObra.ListaInfo.Where(Function(x) x.Valor_es = valor AndAlso x.TipoOperacao_es = tipoOperacao).FirstOrDefault
+                juroObras = listaJurosDeObra.ListaInfo.Where(Function(x) x.Valor_es = valor AndAlso x.EntSai_es = tipoOperacao).FirstOrDefault
                 If juroObras Is Nothing Then
                     Return False
 

@@ -1549,9 +1549,9 @@ Public Class GerItensCotacao
         Try
             Dim PrecoSemIpi As Double
 
-            PrecoSemIpi = CDbl(Format(info.Preco_item, FrmtPRECOCota)) - info.Ipi_item
+            PrecoSemIpi = CDbl(Strings.Format(info.Preco_item, FrmtPRECOCota)) - info.Ipi_item
 
-            info.Preco_item = CDbl(Format(PrecoSemIpi + PrecoSemIpi * (PorcIPI / 100), FrmtPRECOCota))
+            info.Preco_item = CDbl(Strings.Format(PrecoSemIpi + PrecoSemIpi * (PorcIPI / 100), FrmtPRECOCota))
             info.PorcIpi_Item = PorcIPI
             info.Ipi_item = PrecoSemIpi * (PorcIPI / 100)
 
@@ -1565,10 +1565,10 @@ Public Class GerItensCotacao
     Public Function CalculaPorcentagemIpiItemCot(ByVal info As ItensCotacaoInfo, ByVal ValorIPI As Double, ByVal FrmtPRECOCota As String, ByVal FrmtTOTAL As String) As ItensCotacaoInfo
         Try
             Dim PrecoSemIpi As Double
-            PrecoSemIpi = CDbl(Format(info.Preco_item, FrmtPRECOCota)) - info.Ipi_item
+            PrecoSemIpi = CDbl(Strings.Format(info.Preco_item, FrmtPRECOCota)) - info.Ipi_item
             info.Preco_item = info.Preco_item - info.Ipi_item + ValorIPI
             info.Ipi_item = ValorIPI
-            info.PorcIpi_Item = Format(((ValorIPI / PrecoSemIpi) * 100), FrmtTOTAL)
+            info.PorcIpi_Item = Strings.Format(((ValorIPI / PrecoSemIpi) * 100), FrmtTOTAL)
 
             Return info
 
@@ -1580,9 +1580,9 @@ Public Class GerItensCotacao
     Public Function CalculaPorcentagemICMSItemCot(ByVal info As ItensCotacaoInfo, ByVal ValorICMS As Double, ByVal FrmtPRECOCota As String, ByVal FrmtTOTAL As String) As ItensCotacaoInfo
         Try
             Dim PrecoSemIpi As Double
-            PrecoSemIpi = CDbl(Format(info.Preco_item, FrmtPRECOCota)) - info.Ipi_item
+            PrecoSemIpi = CDbl(Strings.Format(info.Preco_item, FrmtPRECOCota)) - info.Ipi_item
             info.ValorIcms_Item = ValorICMS
-            info.PorcIcms_Item = Format(((ValorICMS / PrecoSemIpi) * 100), FrmtTOTAL)
+            info.PorcIcms_Item = Strings.Format(((ValorICMS / PrecoSemIpi) * 100), FrmtTOTAL)
 
             Return info
 
@@ -1594,7 +1594,7 @@ Public Class GerItensCotacao
     Public Function CalculaValorIcmsItemCot(ByVal info As ItensCotacaoInfo, ByVal PorcICMS As Double, ByVal FrmtPRECOCota As String) As ItensCotacaoInfo
         Try
             Dim PrecoSemIpi As Double
-            PrecoSemIpi = CDbl(Format(info.Preco_item, FrmtPRECOCota)) - info.Ipi_item
+            PrecoSemIpi = CDbl(Strings.Format(info.Preco_item, FrmtPRECOCota)) - info.Ipi_item
             info.PorcIcms_Item = PorcICMS
             info.ValorIcms_Item = PrecoSemIpi * (PorcICMS / 100)
 
@@ -1609,10 +1609,10 @@ Public Class GerItensCotacao
         Try
             Dim info As New DiferencaICMSCotacaoInfo
             Dim PrecoSemIpi As Double
-            PrecoSemIpi = CDbl(Format(Preco_Item, FrmtPRECOCota)) - Ipi_Item
+            PrecoSemIpi = CDbl(Strings.Format(Preco_Item, FrmtPRECOCota)) - Ipi_Item
 
             info.ValorDifICMS_dic = ValorDifIcms
-            info.PorcDifICMS_dic = Format((ValorDifIcms / PrecoSemIpi * 100), FrmtTOTAL)
+            info.PorcDifICMS_dic = Strings.Format((ValorDifIcms / PrecoSemIpi * 100), FrmtTOTAL)
 
             Return info
 
@@ -1626,7 +1626,7 @@ Public Class GerItensCotacao
             Dim info As New DiferencaICMSCotacaoInfo
 
             Dim PrecoSemIpi As Double
-            PrecoSemIpi = CDbl(Format(Preco_Item, FrmtPRECOCota)) - Ipi_Item
+            PrecoSemIpi = CDbl(Strings.Format(Preco_Item, FrmtPRECOCota)) - Ipi_Item
             info.PorcDifICMS_dic = PorcDifIcms
             info.ValorDifICMS_dic = PrecoSemIpi * (PorcDifIcms / 100)
 
@@ -1646,6 +1646,7 @@ Public Class GerItensCotacao
         Private _fornecedorAcordoCorporativo As Integer
         Private _tipoFreteInsumo As Byte
         Private _infoPrecosComparativos As ItensCotComparativos_tempInfo
+        Private _infoPedido As GerPedidos.InfoPedido
 
         Public Sub New()
         End Sub
@@ -1663,6 +1664,17 @@ Public Class GerItensCotacao
             End Get
             Set(ByVal Value As ItensCot_tempInfo)
                 _ItensCotTemp = Value
+            End Set
+        End Property
+        ''' <summary>
+        ''' The order the item is written to.
+        ''' </summary>
+        Public Property InfoPedido() As GerPedidos.InfoPedido
+            Get
+                Return _infoPedido
+            End Get
+            Set(ByVal Value As GerPedidos.InfoPedido)
+                _infoPedido = Value
             End Set
         End Property
         Public Property tipoPedido() As Byte
@@ -1717,6 +1729,7 @@ Public Class GerItensCotacao
         Private _fornecedorAcordoCorporativo As Integer
         Private _tipoFreteInsumo As Byte
         Private _infoPrecosComparativos As ItensCotComparativos_tempInfo
+        Private _idUnicoPedidoItem As String
 
         Public Property ItensCotServTemp() As ItensCotServ_tempInfo
             Get
@@ -1724,6 +1737,17 @@ Public Class GerItensCotacao
             End Get
             Set(ByVal Value As ItensCotServ_tempInfo)
                 _ItensCotServTemp = Value
+            End Set
+        End Property
+        ''' <summary>
+        ''' Identifies the order item, so its links in ListaInfoVinculosItem are found by it.
+        ''' </summary>
+        Public Property IdUnicoPedidoItem() As String
+            Get
+                Return _idUnicoPedidoItem
+            End Get
+            Set(ByVal Value As String)
+                _idUnicoPedidoItem = Value
             End Set
         End Property
         Public Property tipoPedido() As Byte
@@ -1776,6 +1800,7 @@ Public Class GerItensCotacao
         Private _numAcordoCorporativo As Integer
         Private _tipoFreteInsumo As Integer
         Private _valorInsumoPedido As Double
+        Private _idUnicoPedidoItem As String
 
         Public Property InfoItemPedSI() As ItemPedSIInfo
             Get
@@ -1783,6 +1808,17 @@ Public Class GerItensCotacao
             End Get
             Set(ByVal Value As ItemPedSIInfo)
                 _InfoItemPedSI = Value
+            End Set
+        End Property
+        ''' <summary>
+        ''' Identifies the order item the link belongs to (IdUnicoPedidoItem of InfoItensCotServ_temp).
+        ''' </summary>
+        Public Property IdUnicoPedidoItem() As String
+            Get
+                Return _idUnicoPedidoItem
+            End Get
+            Set(ByVal Value As String)
+                _idUnicoPedidoItem = Value
             End Set
         End Property
         ''' <summary>

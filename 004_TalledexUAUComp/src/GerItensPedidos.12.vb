@@ -349,7 +349,7 @@ Partial Public Class GerItensPedidos
                 .Where.Insumo_temp.Value = codigoInsumo
                 ' Only items in the quoted stage are summed, so items not yet quoted do not count
                 ' toward the contract total.
-                .Where.Estagio_temp.Value = Repositorio.Enumeradores.EstagioItensCot_temp.estCotado
+                .Where.Estagio_temp.Value = Enumeradores.EstagioItensCot_temp.estCotado
                 .Query.Load("AND")
 
                 If .RowCount > 0 Then
@@ -409,7 +409,7 @@ Partial Public Class GerItensPedidos
 
                 ' This filter belongs to the joined Insumos table, so it must be added to the
                 ' query explicitly. Setting it on gerInsumo alone has no effect on the load.
-                gerInsumo.Where.G1G2_ins.Value = Repositorio.Enumeradores.TipoControleInsumo.Quantidade
+                gerInsumo.Where.G1G2_ins.Value = Enumeradores.TipoControleInsumo.Quantidade
                 .Query.AddWhereParemeter(gerInsumo.Where.G1G2_ins)
 
                 .Query.Load()

@@ -50,13 +50,13 @@ Partial Public Class GerItensPedidos
 
                 'Filtro de data do Pedido                
                 If dataInicioPedido <> "" And dataFimPedido <> "" Then
-                    param = .Where.Pedidos.DtPedido_ped
+                    param = _Pedidos.Where.TearOff.DtPedido_ped
                     param.UseParameter = False
                     param.Operator = DAL.WhereParameter.Operand.Greater_Than_Or_Equal
                     param.Value = dataInicioPedido
                     _ItensCot.Query.AddWhereParemeter(param)
 
-                    param = .Where.Pedidos.DtPedido_ped
+                    param = _Pedidos.Where.TearOff.DtPedido_ped
                     param.UseParameter = False
                     param.Operator = DAL.WhereParameter.Operand.Less_Than_Or_Equal
                     param.Value = dataFimPedido
@@ -109,13 +109,13 @@ Partial Public Class GerItensPedidos
 
                 'Filtro de data do Pedido
                 If dataInicioPedido <> "" And dataFimPedido <> "" Then
-                    param = .Where.Pedidos.DtPedido_ped
+                    param = _Pedidos.Where.TearOff.DtPedido_ped
                     param.UseParameter = False
                     param.Operator = DAL.WhereParameter.Operand.Greater_Than_Or_Equal
                     param.Value = dataInicioPedido
                     _ItensCotServ.Query.AddWhereParemeter(param)
 
-                    param = .Where.Pedidos.DtPedido_ped
+                    param = _Pedidos.Where.TearOff.DtPedido_ped
                     param.UseParameter = False
                     param.Operator = DAL.WhereParameter.Operand.Less_Than_Or_Equal
                     param.Value = dataFimPedido

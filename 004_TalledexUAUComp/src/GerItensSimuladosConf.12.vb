@@ -384,7 +384,7 @@ Partial Public Class GerItensSimuladosConf
                             ' An order is added only if it is not among the orders collected for
                             ' earlier simulated items. Its date is set to now for the order to be
                             ' created.
-                            If PedidosNaoCotados.listPedidos.Where(Function(list) list.Num_ped = informacaoPedido.Num_ped).Count = 0 Then
+                            If PedidosNaoCotados.listPedidos.Where(Function(list) list.Cod_ped = informacaoPedido.Cod_ped).Count = 0 Then
                                 informacaoPedido.DtPedido_ped = DateTime.Now
                                 pedido.Add(informacaoPedido)
                             End If

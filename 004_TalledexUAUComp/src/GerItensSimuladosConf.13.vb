@@ -288,7 +288,7 @@ Partial Public Class GerItensSimuladosConf
                 ' Atualizando Itens de Pedidos Request
                 For Each r As Repositorio.ItemPedSIInfo In repPedidosReap.listSiItemPed.Where(Function(a) a.ItemPed_pedsi = rep.ItemPed_Temp _
                                                                                                   And a.Insumo_pedsi = rep.Insumo_temp _
-                                                                                                  And a.NumObra_pedsi = rep.Obra_temp _
+                                                                                                  And a.Obra_pedsi = rep.Obra_temp _
                                                                                                   And a.NumPedido_PedSi = rep.NumPedido_temp)
 
                     ' Each SI is fetched by its own number. Entries that no longer exist are
@@ -375,7 +375,7 @@ Partial Public Class GerItensSimuladosConf
                 ' Atualizando Itens de Pedidos Request
                 For Each r As Repositorio.ItemPedSIInfo In repPedidosReap.listSiItemPed.Where(Function(a) a.ItemPed_pedsi = rep.ItemPed_ServTemp _
                                                                                                   And a.Insumo_pedsi = rep.Serv_ServTemp _
-                                                                                                  And a.NumObra_pedsi = rep.Obra_ServTemp _
+                                                                                                  And a.Obra_pedsi = rep.Obra_ServTemp _
                                                                                                   And a.NumPedido_PedSi = rep.NumPedido_ServTemp)
 
                     repItemPedSI = repItensPedidos.ConsultarItemPedSiPorChave(r.Num_PedSi)

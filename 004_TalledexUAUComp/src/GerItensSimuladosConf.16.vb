@@ -84,8 +84,8 @@ Partial Public Class GerItensSimuladosConf
                     'INSERINDO VINCULOS PARA AS REFERENCIAS DOS ITENS DE GESTAO DE MATERIAIS 
                     listSiItem = New List(Of ItemPedSIInfo)
                     listSiItem.AddRange(From listSi In dadosOrdemCompra.listSiItemPed Where
-                                                    listSi.CodigoEmp = infPedido.Pedido.Empresa_ped And
-                                                    listSi.CodigoObr = infPedido.Pedido.Obra_ped Select listSi)
+                                                    listSi.Empresa_pedsi = infPedido.Pedido.Empresa_ped And
+                                                    listSi.Obra_pedsi = infPedido.Pedido.Obra_ped Select listSi)
 
                     'salvado lista de vinculos de itens aprovados com pedidos já gerados anteriormente
                     'os dados serão usados para reaproveitamento de compra 
@@ -232,8 +232,8 @@ Partial Public Class GerItensSimuladosConf
                     'INSERINDO VINCULOS PARA AS REFERENCIAS DOS ITENS DE GESTAO DE MATERIAIS 
                     listSiItem = New List(Of ItemPedSIInfo)
                     listSiItem.AddRange(From listSi In dadosOrdemCompra.listSiItemPed Where
-                                                    listSi.CodigoEmp = infPedido.Pedido.Empresa_ped And
-                                                    listSi.CodigoObr = infPedido.Pedido.Obra_ped Select listSi)
+                                                    listSi.Empresa_pedsi = infPedido.Pedido.Empresa_ped And
+                                                    listSi.Obra_pedsi = infPedido.Pedido.Obra_ped Select listSi)
 
                     'salvado lista de vinculos de itens aprovados com pedidos já gerados anteriormente
                     'os dados serão usados para reaproveitamento de compra 
@@ -330,8 +330,8 @@ Partial Public Class GerItensSimuladosConf
                     itemCompra = gerCotacao.ConsultarPedidoPorChave(itensComprasCot.GetColumn("Empresa"), itensComprasCot.GetColumn("Obra"), itensComprasCot.GetColumn("Pedido")).GetInfoData()
 
                     ' Each order number enters listPedidos only once, even when several insumo
-                    ' rows share it. The match is on Pedido_ped alone.
-                    If compras.listPedidos.Where(Function(p) p.Pedido_ped = itensComprasCot.GetColumn("Pedido")).Count = 0 Then
+                    ' rows share it. The match is on Cod_ped alone.
+                    If compras.listPedidos.Where(Function(p) p.Cod_ped = itensComprasCot.GetColumn("Pedido")).Count = 0 Then
                         listPedido.Add(itemCompra)
                     End If
 

@@ -80,7 +80,7 @@ Partial Public Class GerItensSimuladosConf
 
                     lsItensPedidosDeServicos.Add(infoItemPed)
 
-                    Dim siItemPedido As ItemPedSIInfo = ConsultarSiDoItemDePedidoPorCompra(infoItemPed.Empresa_ServTemp, infoItemPed.Obra_ServTemp, infoItemPed.Serv_ServTemp, infoItemPed.NumPedido_ServTemp)
+                    Dim siItemPedido As ItemPedSI = ConsultarSiDoItemDePedidoPorCompra(infoItemPed.Empresa_ServTemp, infoItemPed.Obra_ServTemp, infoItemPed.Serv_ServTemp, infoItemPed.NumPedido_ServTemp)
 
                     lsSiItemPedido.AddRange(MontarListaDeSiItemCompraParaSerInserido(siItemPedido, itemPedidoServDescartadoTemp.QtdeCot_ServTemp, qtdeFormatada, infoItemPed.ItemPed_ServTemp))
 

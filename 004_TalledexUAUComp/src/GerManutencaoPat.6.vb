@@ -52,10 +52,10 @@ Partial Public Class GerManutencaoPat
         Private Shared Sub ItensManut_Join_InsumosGeral(ByRef repositorio As ItensManut, ByVal JoinTipo As enumJoinType)
             Try
                 With repositorio
-                    .Joins.Add(ItensManut.Joins.InsumosGeral, JoinTipo)
+                    .Joins.Add(ItensManut.Relations.InsumosGeral.TableAlias, JoinTipo)
                     ' This join is on ItensManut's own CodIns column, so it can be added without
                     ' any other join in place.
-                    .Joins(ItensManut.Joins.InsumosGeral).CodIns_ItensMnt.JoinColumn = InsumosGeral.ColumnNames.Cod_ins
+                    .Joins(ItensManut.Relations.InsumosGeral.TableAlias).CodIns_ItensMnt.JoinColumn = InsumosGeral.ColumnNames.Cod_ins
                 End With
             Catch ex As Exception
                 Throw
@@ -64,11 +64,11 @@ Partial Public Class GerManutencaoPat
         Private Shared Sub InsumosGeral_Join_UnidInsumoGeral(ByRef repositorio As ItensManut, ByVal JoinTipo As enumJoinType)
             Try
                 With repositorio
-                    .Joins.Add(ItensManut.Joins.UnidInsumoGeral, JoinTipo)
+                    .Joins.Add(ItensManut.Relations.UnidInsumoGeral.TableAlias, JoinTipo)
                     ' The condition is built against the InsumosGeral join, so
                     ' ItensManut_Join_InsumosGeral must already have run on this repositorio
                     ' before this join is added.
-                    .Joins(ItensManut.Joins.UnidInsumoGeral).AddJoinCondition(.Joins(ItensManut.Joins.InsumosGeral), InsumosGeral.Parameters.Cod_ins, WhereParameter.Operand.Equal).JoinColumn = UnidInsumoGeral.ColumnNames.CodIns_UnIns
+                    .Joins(ItensManut.Relations.UnidInsumoGeral.TableAlias).AddJoinCondition(.Joins(ItensManut.Relations.InsumosGeral.TableAlias), InsumosGeral.Parameters.Cod_ins, WhereParameter.Operand.Equal).JoinColumn = UnidInsumoGeral.ColumnNames.CodIns_UnIns
                 End With
             Catch ex As Exception
                 Throw
@@ -77,15 +77,15 @@ Partial Public Class GerManutencaoPat
         Private Shared Sub ItensManut_Join_ItensCot_temp(ByRef repositorio As ItensManut, ByVal JoinTipo As enumJoinType)
             Try
                 With repositorio
-                    .Joins.Add(ItensManut.Joins.ItensCot_temp, JoinTipo)
+                    .Joins.Add(ItensManut.Relations.ItensCot_temp.TableAlias, JoinTipo)
                     ' These properties belong to ItensManut itself, so the match is on its own
                     ' columns. Empresa, Obra, Insumo, NumPedido and ItemPed together form the
                     ' link, and dropping any one widens the match.
-                    .Joins(ItensManut.Joins.ItensCot_temp).Empresa_ItensMnt.JoinColumn = ItensCot_temp.ColumnNames.Empresa_temp
-                    .Joins(ItensManut.Joins.ItensCot_temp).Obra_ItensMnt.JoinColumn = ItensCot_temp.ColumnNames.Obra_temp
-                    .Joins(ItensManut.Joins.ItensCot_temp).Insumo_ItensMnt.JoinColumn = ItensCot_temp.ColumnNames.Insumo_temp
-                    .Joins(ItensManut.Joins.ItensCot_temp).NumPedido_ItensMnt.JoinColumn = ItensCot_temp.ColumnNames.NumPedido_temp
-                    .Joins(ItensManut.Joins.ItensCot_temp).ItemPed_ItensMnt.JoinColumn = ItensCot_temp.ColumnNames.ItemPed_Temp
+                    .Joins(ItensManut.Relations.ItensCot_temp.TableAlias).Empresa_ItensMnt.JoinColumn = ItensCot_temp.ColumnNames.Empresa_temp
+                    .Joins(ItensManut.Relations.ItensCot_temp.TableAlias).Obra_ItensMnt.JoinColumn = ItensCot_temp.ColumnNames.Obra_temp
+                    .Joins(ItensManut.Relations.ItensCot_temp.TableAlias).Insumo_ItensMnt.JoinColumn = ItensCot_temp.ColumnNames.Insumo_temp
+                    .Joins(ItensManut.Relations.ItensCot_temp.TableAlias).NumPedido_ItensMnt.JoinColumn = ItensCot_temp.ColumnNames.NumPedido_temp
+                    .Joins(ItensManut.Relations.ItensCot_temp.TableAlias).ItemPed_ItensMnt.JoinColumn = ItensCot_temp.ColumnNames.ItemPed_Temp
                 End With
             Catch ex As Exception
                 Throw
@@ -94,11 +94,11 @@ Partial Public Class GerManutencaoPat
         Private Shared Sub ItensCot_temp_Join_Cotacao(ByRef repositorio As ItensManut, ByVal JoinTipo As enumJoinType)
             Try
                 With repositorio
-                    .Joins.Add(ItensManut.Joins.Cotacao, JoinTipo)
+                    .Joins.Add(ItensManut.Relations.Cotacao.TableAlias, JoinTipo)
                     ' Links to the ItensCot_temp join rather than to ItensManut, so
                     ' ItensManut_Join_ItensCot_temp has to be applied first.
-                    .Joins(ItensManut.Joins.Cotacao).AddJoinCondition(.Joins(ItensManut.Joins.ItensCot_temp), ItensCot_temp.Parameters.Empresa_temp, WhereParameter.Operand.Equal).JoinColumn = Cotacao.ColumnNames.Empresa_cot
-                    .Joins(ItensManut.Joins.Cotacao).AddJoinCondition(.Joins(ItensManut.Joins.ItensCot_temp), ItensCot_temp.Parameters.Cotacao_temp, WhereParameter.Operand.Equal).JoinColumn = Cotacao.ColumnNames.Num_cot
+                    .Joins(ItensManut.Relations.Cotacao.TableAlias).AddJoinCondition(.Joins(ItensManut.Relations.ItensCot_temp.TableAlias), ItensCot_temp.Parameters.Empresa_temp, WhereParameter.Operand.Equal).JoinColumn = Cotacao.ColumnNames.Empresa_cot
+                    .Joins(ItensManut.Relations.Cotacao.TableAlias).AddJoinCondition(.Joins(ItensManut.Relations.ItensCot_temp.TableAlias), ItensCot_temp.Parameters.Cotacao_temp, WhereParameter.Operand.Equal).JoinColumn = Cotacao.ColumnNames.Num_cot
                 End With
             Catch ex As Exception
                 Throw
@@ -107,11 +107,11 @@ Partial Public Class GerManutencaoPat
         Private Shared Sub Cotacao_Join_Simulacoes(ByRef repositorio As ItensManut, ByVal JoinTipo As enumJoinType)
             Try
                 With repositorio
-                    .Joins.Add(ItensManut.Joins.Simulacoes, JoinTipo)
+                    .Joins.Add(ItensManut.Relations.Simulacoes.TableAlias, JoinTipo)
                     ' Reads the Cotacao join, so the ItensCot_temp and Cotacao joins must both be
                     ' added before this one.
-                    .Joins(ItensManut.Joins.Simulacoes).AddJoinCondition(.Joins(ItensManut.Joins.Cotacao), Cotacao.Parameters.Empresa_cot, WhereParameter.Operand.Equal).JoinColumn = Simulacoes.ColumnNames.Empresa_sml
-                    .Joins(ItensManut.Joins.Simulacoes).AddJoinCondition(.Joins(ItensManut.Joins.Cotacao), Cotacao.Parameters.Num_cot, WhereParameter.Operand.Equal).JoinColumn = Simulacoes.ColumnNames.NumCot_sml
+                    .Joins(ItensManut.Relations.Simulacoes.TableAlias).AddJoinCondition(.Joins(ItensManut.Relations.Cotacao.TableAlias), Cotacao.Parameters.Empresa_cot, WhereParameter.Operand.Equal).JoinColumn = Simulacoes.ColumnNames.Empresa_sml
+                    .Joins(ItensManut.Relations.Simulacoes.TableAlias).AddJoinCondition(.Joins(ItensManut.Relations.Cotacao.TableAlias), Cotacao.Parameters.Num_cot, WhereParameter.Operand.Equal).JoinColumn = Simulacoes.ColumnNames.NumCot_sml
                 End With
             Catch ex As Exception
                 Throw
@@ -120,12 +120,12 @@ Partial Public Class GerManutencaoPat
         Private Shared Sub Simulacoes_Join_ItensSimulados(ByRef repositorio As ItensManut, ByVal JoinTipo As enumJoinType)
             Try
                 With repositorio
-                    .Joins.Add(ItensManut.Joins.ItensSimulados, JoinTipo)
+                    .Joins.Add(ItensManut.Relations.ItensSimulados.TableAlias, JoinTipo)
                     ' Depends on the Simulacoes join already being present, which in turn needs
                     ' the whole chain back to ItensCot_temp.
-                    .Joins(ItensManut.Joins.ItensSimulados).AddJoinCondition(.Joins(ItensManut.Joins.Simulacoes), Simulacoes.Parameters.Empresa_sml, WhereParameter.Operand.Equal).JoinColumn = ItensSimulados.ColumnNames.Empresa_sim
-                    .Joins(ItensManut.Joins.ItensSimulados).AddJoinCondition(.Joins(ItensManut.Joins.Simulacoes), Simulacoes.Parameters.NumCot_sml, WhereParameter.Operand.Equal).JoinColumn = ItensSimulados.ColumnNames.Cotacao_sim
-                    .Joins(ItensManut.Joins.ItensSimulados).AddJoinCondition(.Joins(ItensManut.Joins.Simulacoes), Simulacoes.Parameters.Numero_Sml, WhereParameter.Operand.Equal).JoinColumn = ItensSimulados.ColumnNames.NumSimu_sim
+                    .Joins(ItensManut.Relations.ItensSimulados.TableAlias).AddJoinCondition(.Joins(ItensManut.Relations.Simulacoes.TableAlias), Simulacoes.Parameters.Empresa_sml, WhereParameter.Operand.Equal).JoinColumn = ItensSimulados.ColumnNames.Empresa_sim
+                    .Joins(ItensManut.Relations.ItensSimulados.TableAlias).AddJoinCondition(.Joins(ItensManut.Relations.Simulacoes.TableAlias), Simulacoes.Parameters.NumCot_sml, WhereParameter.Operand.Equal).JoinColumn = ItensSimulados.ColumnNames.Cotacao_sim
+                    .Joins(ItensManut.Relations.ItensSimulados.TableAlias).AddJoinCondition(.Joins(ItensManut.Relations.Simulacoes.TableAlias), Simulacoes.Parameters.Numero_Sml, WhereParameter.Operand.Equal).JoinColumn = ItensSimulados.ColumnNames.NumSimu_sim
                 End With
             Catch ex As Exception
                 Throw
@@ -134,16 +134,16 @@ Partial Public Class GerManutencaoPat
         Private Shared Sub ItensSimulados_Join_ItensSimuladosConf(ByRef repositorio As ItensManut, ByVal JoinTipo As enumJoinType)
             Try
                 With repositorio
-                    .Joins.Add(ItensManut.Joins.ItensSimuladosConf, JoinTipo)
+                    .Joins.Add(ItensManut.Relations.ItensSimuladosConf.TableAlias, JoinTipo)
                     ' Depends on the ItensSimulados join, so this is the last step of the chain
                     ' that starts at ItensManut_Join_ItensCot_temp.
-                    .Joins(ItensManut.Joins.ItensSimuladosConf).AddJoinCondition(.Joins(ItensManut.Joins.ItensSimulados), ItensSimulados.Parameters.Empresa_sim, WhereParameter.Operand.Equal).JoinColumn = ItensSimuladosConf.ColumnNames.Empresa_Simc
-                    .Joins(ItensManut.Joins.ItensSimuladosConf).AddJoinCondition(.Joins(ItensManut.Joins.ItensSimulados), ItensSimulados.Parameters.Cotacao_sim, WhereParameter.Operand.Equal).JoinColumn = ItensSimuladosConf.ColumnNames.Cotacao_simc
-                    .Joins(ItensManut.Joins.ItensSimuladosConf).AddJoinCondition(.Joins(ItensManut.Joins.ItensSimulados), ItensSimulados.Parameters.NumSimu_sim, WhereParameter.Operand.Equal).JoinColumn = ItensSimuladosConf.ColumnNames.NumSimu_Simc
+                    .Joins(ItensManut.Relations.ItensSimuladosConf.TableAlias).AddJoinCondition(.Joins(ItensManut.Relations.ItensSimulados.TableAlias), ItensSimulados.Parameters.Empresa_sim, WhereParameter.Operand.Equal).JoinColumn = ItensSimuladosConf.ColumnNames.Empresa_Simc
+                    .Joins(ItensManut.Relations.ItensSimuladosConf.TableAlias).AddJoinCondition(.Joins(ItensManut.Relations.ItensSimulados.TableAlias), ItensSimulados.Parameters.Cotacao_sim, WhereParameter.Operand.Equal).JoinColumn = ItensSimuladosConf.ColumnNames.Cotacao_simc
+                    .Joins(ItensManut.Relations.ItensSimuladosConf.TableAlias).AddJoinCondition(.Joins(ItensManut.Relations.ItensSimulados.TableAlias), ItensSimulados.Parameters.NumSimu_sim, WhereParameter.Operand.Equal).JoinColumn = ItensSimuladosConf.ColumnNames.NumSimu_Simc
                     ' CodIns and CodForn are part of the key, so a confirmed row matches per
                     ' supply item and supplier within one simulation, not per simulation alone.
-                    .Joins(ItensManut.Joins.ItensSimuladosConf).AddJoinCondition(.Joins(ItensManut.Joins.ItensSimulados), ItensSimulados.Parameters.CodIns_Sim, WhereParameter.Operand.Equal).JoinColumn = ItensSimuladosConf.ColumnNames.CodIns_Simc
-                    .Joins(ItensManut.Joins.ItensSimuladosConf).AddJoinCondition(.Joins(ItensManut.Joins.ItensSimulados), ItensSimulados.Parameters.CodForn_Sim, WhereParameter.Operand.Equal).JoinColumn = ItensSimuladosConf.ColumnNames.CodForn_Simc
+                    .Joins(ItensManut.Relations.ItensSimuladosConf.TableAlias).AddJoinCondition(.Joins(ItensManut.Relations.ItensSimulados.TableAlias), ItensSimulados.Parameters.CodIns_Sim, WhereParameter.Operand.Equal).JoinColumn = ItensSimuladosConf.ColumnNames.CodIns_Simc
+                    .Joins(ItensManut.Relations.ItensSimuladosConf.TableAlias).AddJoinCondition(.Joins(ItensManut.Relations.ItensSimulados.TableAlias), ItensSimulados.Parameters.CodForn_Sim, WhereParameter.Operand.Equal).JoinColumn = ItensSimuladosConf.ColumnNames.CodForn_Simc
                 End With
             Catch ex As Exception
                 Throw
@@ -177,6 +177,7 @@ Partial Public Class GerManutencaoPat
         Aprovado
         Concluido
         Faturado
+        Cancelada
     End Enum
 
     Public Enum TipoAnalise

@@ -63,8 +63,8 @@ Public Class GerNumControl
 
         'busque código da operação mais recente
         numControl.Aggregate.UltimoNum_Nc.Function = AggregateParameter.Func.Max
-        numControl.Query.AddResultColumn(NumControlInfo.ColumnNames.Chave_Nc)
-        numControl.Query.AddGroupBy(NumControlInfo.ColumnNames.Chave_Nc)
+        numControl.Query.AddResultColumn(NumControl.ColumnNames.Chave_Nc)
+        numControl.Query.AddGroupBy(NumControl.ColumnNames.Chave_Nc)
         numControl.Where.Chave_Nc.Value = ReservNumControl.Chave_Nc
 
 
@@ -223,8 +223,8 @@ Public Class GerNumControl
 
         'busque código da operação mais recente
         numControl.Aggregate.UltimoNum_Nc.Function = AggregateParameter.Func.Max
-        numControl.Query.AddResultColumn(NumControlInfo.ColumnNames.Chave_Nc)
-        numControl.Query.AddGroupBy(NumControlInfo.ColumnNames.Chave_Nc)
+        numControl.Query.AddResultColumn(NumControl.ColumnNames.Chave_Nc)
+        numControl.Query.AddGroupBy(NumControl.ColumnNames.Chave_Nc)
         numControl.Where.Chave_Nc.Value = GerNumControl.Chave_Nc
 
         tm.BeginTransaction()
@@ -303,8 +303,8 @@ Public Class GerNumControl
 
         'busque código da operação mais recente
         numControl.Aggregate.UltimoNum_Nc.Function = AggregateParameter.Func.Max
-        numControl.Query.AddResultColumn(NumControlInfo.ColumnNames.Chave_Nc)
-        numControl.Query.AddGroupBy(NumControlInfo.ColumnNames.Chave_Nc)
+        numControl.Query.AddResultColumn(NumControl.ColumnNames.Chave_Nc)
+        numControl.Query.AddGroupBy(NumControl.ColumnNames.Chave_Nc)
         numControl.Where.Chave_Nc.Value = GerNumControl.Chave_Nc
 
         tm.BeginTransaction()

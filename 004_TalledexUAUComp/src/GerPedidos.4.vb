@@ -44,7 +44,7 @@ Partial Public Class GerPedidos
         Try
             Dim itemPedSi As New ItemPedSI
             sql.Append($"DELETE FROM ItemPedSI WHERE Empresa_pedsi = {empresa} AND Obra_pedsi = '{Replace(obra, "'", "''")}' AND NumPedido_pedsi = {pedido} ")
-            itemPedSi.ExecuteSql(sql.ToString(), Nothing, DAL.Transacao.NoLock.None, Nothing)
+            itemPedSi.ExecuteSql(sql.ToString(), Nothing, , Nothing)
         Catch ex As Exception
             Throw
         End Try
@@ -55,7 +55,7 @@ Partial Public Class GerPedidos
         Try
             Dim itemPedSi As New ItemPedSI
             sql.Append($"UPDATE ItemPedSI SET ItemContrato_PedSi = NULL WHERE Empresa_pedsi = {empresa} AND Obra_pedsi = '{Replace(obra, "'", "''")}' AND NumPedido_pedsi = {pedido} ")
-            itemPedSi.ExecuteSql(sql.ToString(), Nothing, DAL.Transacao.NoLock.None, Nothing)
+            itemPedSi.ExecuteSql(sql.ToString(), Nothing, , Nothing)
         Catch
             Throw
         End Try
@@ -66,7 +66,7 @@ Partial Public Class GerPedidos
         Try
             Dim itensCot_temp As New ItensCot_temp()
             sql.Append($"UPDATE ItensCot_temp SET NumContServico_temp = NULL WHERE Empresa_temp = {empresa} AND Obra_temp = '{Replace(obra, "'", "''")}' AND NumPedido_temp = {pedido} ")
-            itensCot_temp.ExecuteSql(sql.ToString(), Nothing, DAL.Transacao.NoLock.None, Nothing)
+            itensCot_temp.ExecuteSql(sql.ToString(), Nothing, , Nothing)
         Catch
             Throw
         End Try

@@ -68,7 +68,7 @@ Partial Public Class GerPedidos
                     Dim _sisRateio As IEnumerable(Of SiPendente.VinculoSiPedido) = From Sis In listaVinculoSiPedido
                                                      Where Sis.InsumoSi = conjuntoItemPedido.InsumoSi AndAlso
                                                          Sis.MesSi = conjuntoItemPedido.MesSi AndAlso
-                                                         Sis.ItemPedido = conjuntoItemPedido.InsumoItemPedido AndAlso
+                                                         Sis.InsumoItemPedido = conjuntoItemPedido.InsumoItemPedido AndAlso
                                                          Sis.ContratoSi = conjuntoItemPedido.ContratoSi AndAlso
                                                          Sis.ProdutoSi = conjuntoItemPedido.ProdutoSi
                                                      Select Sis

@@ -27,10 +27,10 @@ Partial Public Class GerPedidos
                 Me.ValidarSaldoVerbaPedido(ListaInfoSiVinculadaVerba.ToArray, ResultadoVerbaSiDisponivelTotalPL, True, 0, Nothing)
                 ListaItemPlanejamentoInsuficiente = Me.PreencherListaPlanejamentoInsuficiente(ResultadoVerbaSiDisponivelTotalPL)
                 For Each ItemPlan In ListaItemPlanejamentoInsuficiente
-                    ' Every link whose CodigoInsumoVinc equals the short item's Insumo is
+                    ' Every link whose InsumoSi equals the short item's Insumo is
                     ' flagged, not just the first. The items inside the caller's list are changed
                     ' in place.
-                    Dim VinculoSiFiltrado = (From Sis In ListaVinculoSiPedido Where Sis.CodigoInsumoVinc = ItemPlan.Insumo Select Sis)
+                    Dim VinculoSiFiltrado = (From Sis In ListaVinculoSiPedido Where Sis.InsumoSi = ItemPlan.Insumo Select Sis)
                     For Each VinculosiItem In VinculoSiFiltrado
                         VinculosiItem.IndicadorPlanejamentoSiDisponivelInsuficiente = 1
                     Next

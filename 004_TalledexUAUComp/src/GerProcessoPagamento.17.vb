@@ -567,4 +567,24 @@ Partial Public Class GerProcessoPagamento
         End Try
     End Function
 
+    ''' <summary>
+    ''' Writes (updates, or inserts when missing) the SI details of one item of the process; stops
+    ''' at the first failure and returns it.
+    ''' </summary>
+    Public Function AtualizarItemProcSiDoItensDeProcesso(ByVal codigoEmpresa As Integer, ByVal codigoObra As String, ByVal numeroProcesso As Integer,
+                                                         ByVal codigoInsumo As String, ByVal listaItemProcSi As List(Of ItemProcSIInfo)) As ResultadoExecucao
+        Dim resultado As New ResultadoExecucao
+        Dim gerItemProcSI As New GerItemProcSI
+
+        resultado.Sucesso = True
+        For Each itemProcSi As ItemProcSIInfo In listaItemProcSi
+            resultado = gerItemProcSI.GravarItemProcSi(itemProcSi)
+            If Not resultado.Sucesso Then
+                Return resultado
+            End If
+        Next
+
+        Return resultado
+    End Function
+
 End Class

@@ -211,7 +211,7 @@ Partial Public Class GerProcessoPagamento
 
                         manut = New Manutencao
                         manut = repoGerManutencaoPat.ConsultarManutencao(CInt(itemManut.DefaultView.Fields("NumMnt_ItensMnt").Value), CInt(itemManut.DefaultView.Fields("NumPat_ItensMnt").Value))
-                        manut.Status_Mnt = StatusManut.Cancelada
+                        manut.Status_Mnt = GerManutencaoPat.StatusManutencao.Cancelada
                         repoGerManutencaoPat.AlterarManutencao(manut.GetInfoData())
                         itemManut.MoveNext()
                     Loop

@@ -90,6 +90,14 @@ Partial Public Class GerProcessoPagamento : Implements IDisposable
         Valor24 = 24
         <Description("26 – Acompanhamento de ordem de serviço")>
         Valor26 = 26
+        ' Origins the antecipado update names; no file gives their codes, so they follow the last
+        ' code in use (29).
+        ReciboConstrutora = 30
+        RescisaoFim = 31
+        PagamentoParcela = 32
+        NotasFiscaisPJ = 33
+        ImpostosPessoais = 34
+        AjusteFGTS = 35
     End Enum
     ''' <summary>
     ''' Numbering starts at 1, so an unset field of this type holds 0, which matches no member.
@@ -98,6 +106,8 @@ Partial Public Class GerProcessoPagamento : Implements IDisposable
         descontoNormal = 1
         descVinculado = 2
         descFatDireto = 3
+        descPagtoMed = 4
+        descReaj = 5
     End Enum
 
     Private Enum TipoParametroTelaEmissao
@@ -165,6 +175,31 @@ Partial Public Class GerProcessoPagamento : Implements IDisposable
         Adiantamento = 2
         Patrimonio = 9
         Folha = 18
+    End Enum
+
+    ''' <summary>
+    ''' Instalment a fiscal document is linked to in a process created from a parent; each
+    ''' such process has one instalment, number 1.
+    ''' </summary>
+    Public Enum TipoListaNotfiscProc
+        Processo_Pagamento = 1
+    End Enum
+
+    ''' <summary>
+    ''' Electronic payment form codes (TipopagParc_proc), as in FormasPagamento's catalogue.
+    ''' </summary>
+    Public Enum TiposFormasPagamento
+        PixCopiaECola = 47
+    End Enum
+
+    ''' <summary>Item type (tipoItem) that has a withholding spread over the instalments.</summary>
+    Public Enum EnumItem
+        FaturamentoDireto = 1
+    End Enum
+
+    ''' <summary>Payment type of a tax code (TipoPgto_Cimp) spread over the instalments by percentage.</summary>
+    Public Enum EnumImposto
+        ParcelasPercentual = 1
     End Enum
 
     ''' <summary>

@@ -154,10 +154,10 @@ Partial Public Class GerRequisicaoCompra
                 ' Quotes are doubled because the list is embedded in a SQL literal. The inner
                 ' join keeps only items whose company and project appear in the
                 ' comma-separated list.
-                .Query.AddJoin("SELECT * FROM fn_ListEmpObr('" & Replace(empresaObra, "'", "''") & "',',')", "EmpObras", WhereParameter.JoinType.Inner,
+                .Joins.Add("SELECT * FROM fn_ListEmpObr('" & Replace(empresaObra, "'", "''") & "',',')", "EmpObras", JoinParameter.enumJoinType.Inner,
                                 True)
-                .Query.Joins("EmpObras").Empresa_ServTemp.JoinColumn = "Empresa"
-                .Query.Joins("EmpObras").Obra_ServTemp.JoinColumn = "Obra"
+                .Joins("EmpObras").Empresa_ServTemp.JoinColumn = "Empresa"
+                .Joins("EmpObras").Obra_ServTemp.JoinColumn = "Obra"
 
                 'Não retona itens excluídos
                 If Not retornaItensExcluidos Then

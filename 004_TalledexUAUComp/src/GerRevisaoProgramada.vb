@@ -774,7 +774,7 @@ Public Class GerRevisaoProgramada
         Dim RevProg As RevisaoProgramada
         Try
             Dim GR As New GerRevisaoPatrimonio
-            Revisoes = GR.ConsultarDadosRevisaoPatrimonio(GerRevisaoPatrimonio.ConsultarPor.CodigoPatrimonio, CStr(NumeroPatrimonio), "")
+            Revisoes = GR.ConsultarDadosRevisaoPatrimonio(GerRevisaoPatrimonio.ConsultarPor.NumeroPatrimonio, CStr(NumeroPatrimonio), "")
             Dim RevFuts As New List(Of RevisaoFutura)
             Dim CodigoRevisao As Integer
             Dim FuturaRevisao As RevisaoFutura

@@ -468,7 +468,7 @@ Partial Public Class GerSimulacao
 
             ' The "AND" argument combines the three filters, so a row is returned only if it
             ' matches all of them.
-            objItensManut.Query.Load(, "AND")
+            objItensManut.Query.Load("AND")
 
             Return objItensManut
         Catch ex As Exception

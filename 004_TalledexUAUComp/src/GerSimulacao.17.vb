@@ -404,8 +404,8 @@ Partial Public Class GerSimulacao
 
             Resultado.Sucesso = True
 
-            Dim RetSimAprov As UAUrecordset = GerSim.ConsultarSimulacoesComStatusAprovada(InfoSimulacao.Empresa_sml, InfoSimulacao.NumCot_sml, -1)
-            Dim RetSimNaoAprov As UAUrecordset = GerSim.ConsultarSimulacoesComStatusNaoAprovada(InfoSimulacao.Empresa_sml, InfoSimulacao.NumCot_sml, -1)
+            Dim RetSimAprov As Simulacoes = GerSim.ConsultarSimulacoesComStatusAprovada(InfoSimulacao.Empresa_sml, InfoSimulacao.NumCot_sml, -1)
+            Dim RetSimNaoAprov As Simulacoes = GerSim.ConsultarSimulacoesComStatusNaoAprovada(InfoSimulacao.Empresa_sml, InfoSimulacao.NumCot_sml, -1)
 
             ' Or evaluates both counts; both recordsets are already loaded above.
             If RetSimAprov.RowCount > 0 Or RetSimNaoAprov.RowCount = 0 Then
@@ -434,7 +434,7 @@ Partial Public Class GerSimulacao
 
             Resultado.Sucesso = True
 
-            Dim RetSimUsrAprov As UAUrecordset = GerSimDto.ConsultarAprovacaoSimulacoes(InfoSimulacao.Empresa_sml, InfoSimulacao.NumCot_sml, InfoSimulacao.Numero_Sml, InfoSimulacao.Usr_Sml)
+            Dim RetSimUsrAprov As AprovacaoSimulacao = GerSimDto.ConsultarAprovacaoSimulacoes(InfoSimulacao.Empresa_sml, InfoSimulacao.NumCot_sml, InfoSimulacao.Numero_Sml, InfoSimulacao.Usr_Sml)
 
             ' Sucesso stays True only when the user has no approval row for this simulation.
             If RetSimUsrAprov.RowCount > 0 Then

@@ -258,14 +258,14 @@ Partial Public Class GerSimulacao
 
                 'Cotação geral
                 If Cotacao.CodCotacaoGeral <= 0 Then
-                    listSimulacoes = ConsultarSimulacoes(Cotacao.CodEmpresa, Cotacao.CodCotacao, -1).ToList
+                    listSimulacoes = ConsultarSimulacoes(Cotacao.CodEmpresa, Cotacao.CodCotacao, -1).ToList(Of SimulacoesInfo)
                 Else
-                    ListaCotacoes = obj.ConsultarCotacao(True, 0, Cotacao.Empresa, Cotacao.CodCotacaoGeral).ToList
+                    ListaCotacoes = obj.ConsultarCotacao(True, 0, Cotacao.Empresa, Cotacao.CodCotacaoGeral).ToList(Of CotacaoInfo)
 
                     For Each itemCotacao As CotacaoInfo In ListaCotacoes
                         'Consulta as simulações
                         objSimulacao = ConsultarSimulacoes(itemCotacao.Empresa_cot, itemCotacao.Num_cot, -1)
-                        listSimulacoes.AddRange(objSimulacao.ToList)
+                        listSimulacoes.AddRange(objSimulacao.ToList(Of SimulacoesInfo))
                     Next itemCotacao
                 End If
 

@@ -69,7 +69,7 @@ Partial Public Class GerSimulacao
                     simulacaoAprovada = ConsultarSimulacoes(empresa, cotacao, simulacao).GetInfoData
                     resultado = RetornaMensagemSimulacaoNaoAprovada(simulacaoAprovada,
                                                                                 False,
-                                                                                  "Motivo    : A simulação encontra-se reprovada.",, If(retornandoSimulacao = enmRetornandoSimulacao.reprovando, "reprovar", "retornar"))
+                                                                                  "Motivo    : A simulação encontra-se reprovada.", "", If(retornandoSimulacao = enmRetornandoSimulacao.reprovando, "reprovar", "retornar"))
                     Return resultado
                 End If
             End If
@@ -171,7 +171,7 @@ Partial Public Class GerSimulacao
             ' Approvals are read before they are deleted so their justification numbers are
             ' still known for the loop. A zero justification number means there is nothing to
             ' remove.
-            AprovCf = daprovCf.ConsultarAprovacaoSimulacaoConf(empresa, , simulacao, cotacao)
+            AprovCf = daprovCf.ConsultarAprovacaoSimulacaoConf(empresa, "", simulacao, cotacao)
             Call daprovCf.ExcluirAprovacaoSimulacaoConfPorCotacao(empresa, cotacao, simulacao)
             While Not AprovCf.DefaultView.EOF
 

@@ -134,7 +134,7 @@ Partial Public Class GerSimulacao
 
             ' Goes on only when the type is TipoCotacao.Servico or CotacaoServico accepts it.
             ' Any other type returns Sucesso True without querying.
-            If tipoCotacao <> Getion.Enums.TipoCotacao.Servico AndAlso Not gerCotacao.CotacaoServico(tipoCotacao) Then
+            If tipoCotacao <> GerCotacao.TipoCotacao.Servico AndAlso Not gerCotacao.CotacaoServico(tipoCotacao) Then
                 Return retorno
             End If
 

@@ -233,9 +233,9 @@ Partial Public Class GerSimulacao
         Try
             With objAprovacaoSimulacao
 
-                .TipoDoProcesso = Comp.Aprovacao.Enumeradores.EnTipoProcessoAprovacao.ConfirmacaoCotacao
+                .TipoDoProcesso = EnTipoAprovacao.ConfirmacaoCotacao
                 .EstruturaAprovacao = 5
-                .Acao = Comp.Aprovacao.Enumeradores.EnAcao.Aprovacao
+                .Acao = EnAcao.Aprovacao
                 .NumeroSimulacao = dados.numSimulacao
                 .NumeroCotacao = dados.numCotacao
                 .CodigoDaEmpresa = dados.empresa

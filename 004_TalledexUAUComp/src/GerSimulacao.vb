@@ -497,7 +497,7 @@ Partial Public Class GerSimulacao
       sqlText.AppendLine(" SET Aprovada_Smlc = " & infoSimulacoesConf.Aprovada_Smlc)
       ' The date literal is written month first, and how the server reads it depends on the
       ' session's date format.
-      sqlText.AppendLine(" , DataConf_Smlc = '" & Format(infoSimulacoesConf.DataConf_Smlc, "MM/dd/yyyy HH:mm:ss") & "'")
+      sqlText.AppendLine(" , DataConf_Smlc = '" & Strings.Format(infoSimulacoesConf.DataConf_Smlc, "MM/dd/yyyy HH:mm:ss") & "'")
       sqlText.AppendLine(" , UsrConf_Smlc = '" & Replace(infoSimulacoesConf.UsrConf_Smlc, "'", "''") & "'")
       ' The obra is matched exactly here, so an empty ObraCot_Smlc only matches rows whose obra
       ' is empty.

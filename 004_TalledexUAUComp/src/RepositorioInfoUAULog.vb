@@ -163,7 +163,7 @@ Public Class RepositorioInfoUAULog
             Dim i = 0
             ' The upper bound is Count - 1, so an empty list gives a zero-length array.
             Dim retorno(listaArq.Count - 1) As String
-            For Each val In listaArq
+            For Each val As String In listaArq
                 retorno(i) = val
                 i +=
                     1

@@ -303,6 +303,11 @@ Partial Public Class GerRequisicaoCompra
 
     End Function
 
+    ''' <summary>Rule of the payment days of a direct-billing requisition (tipoRegraPgto).</summary>
+    Public Enum EnumRegraPagtoFatDireto As Byte
+        Antecipado = 0
+    End Enum
+
     Public Function CalcularDataPagamentoRequisicao(diasPgto As Integer, dataEntrega As Date, tipoRegraPgto As Byte) As Date
 
         Try

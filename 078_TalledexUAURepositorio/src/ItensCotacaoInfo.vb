@@ -136,6 +136,20 @@ Public Class ItensCotacaoInfo
    End Property
 
    '''<summary>
+   ''' Predicate for List.FindIndex: True for the material whose code is this item's CodIns_item.
+   '''</summary>
+   Public Function FindByIns(ByVal insumo As InsumosGeralInfo) As Boolean
+      Return insumo.Cod_ins = Me.CodIns_item
+   End Function
+
+   '''<summary>
+   ''' Predicate for List.FindIndex: True for the item with this item's CodIns_item.
+   '''</summary>
+   Public Function FindByItem(ByVal item As ItensCotacaoInfo) As Boolean
+      Return item.CodIns_item = Me.CodIns_item
+   End Function
+
+   '''<summary>
    ''' LOJ.ItensCotacao.CondPag_item
    '''</summary>
    Public Overridable Property CondPag_item() As byte

@@ -1565,6 +1565,39 @@ Public MustInherit Class _ItensManut
       Return _joins
     End Get
   End Property
+  ''' <summary>The tables ItensManut is joined with; TableAlias is the alias (the table name) each is joined under.</summary>
+  <System.Runtime.InteropServices.ComVisible(False)> Public Class Relations
+    Public Class Manutencao
+      Public Const TableAlias As String = "Manutencao"
+    End Class
+    Public Class Patrimonio
+      Public Const TableAlias As String = "Patrimonio"
+    End Class
+    Public Class InsumosGeral
+      Public Const TableAlias As String = "InsumosGeral"
+    End Class
+    Public Class ItensCot_temp
+      Public Const TableAlias As String = "ItensCot_temp"
+    End Class
+    Public Class Pedidos
+      Public Const TableAlias As String = "Pedidos"
+    End Class
+    Public Class UnidInsumoGeral
+      Public Const TableAlias As String = "UnidInsumoGeral"
+    End Class
+    Public Class Cotacao
+      Public Const TableAlias As String = "Cotacao"
+    End Class
+    Public Class Simulacoes
+      Public Const TableAlias As String = "Simulacoes"
+    End Class
+    Public Class ItensSimulados
+      Public Const TableAlias As String = "ItensSimulados"
+    End Class
+    Public Class ItensSimuladosConf
+      Public Const TableAlias As String = "ItensSimuladosConf"
+    End Class
+  End Class
 #End Region
 
 #Region "Add/Insert/Update/Delete"

@@ -47,7 +47,7 @@ Namespace Boletos
                         .Append("            ON Boleto.SeuNum_Bol  = PropostaRecebAuto.SeuNum_rea ")
                         .Append("            AND Boleto.Banco_Bol  = PropostaRecebAuto.Banco_Rea ")
                         .Append("WHERE  (RecebAuto.SeuNum_Rea Is Null AND PropostaRecebAuto.SeuNum_Rea Is Null)")
-                    ElseIf tipoBoleto = EnumeradoresBoleto.TipoBoleto.ContaReceber Then
+                    ElseIf tipoBoleto = EnumeradoresBoleto.TipoBoleto.Venda Then
                         .Append("       LEFT JOIN RecebAuto ")
                         .Append("            ON Boleto.SeuNum_Bol  = RecebAuto.SeuNum_rea ")
                         .Append("            AND Boleto.Banco_Bol  = RecebAuto.Banco_Rea ")
@@ -85,8 +85,8 @@ Namespace Boletos
             Dim orpRecebAuto As New RecebAuto
             Dim sql As New System.Text.StringBuilder
             Try
-                ' Any tipo other than ContaReceber takes the proposal branch.
-                If tipo = EnumeradoresBoleto.TipoBoleto.ContaReceber Then
+                ' Any tipo other than Venda takes the proposal branch.
+                If tipo = EnumeradoresBoleto.TipoBoleto.Venda Then
                     sql.AppendLine(" SELECT  RADifHoje.SeuNum_Rea As SeuNumero,                 ")
                     sql.AppendLine("         RADifHoje.Banco_Rea As Banco,                      ")
                     sql.AppendLine("         RADifHoje.NumParcPrc_Rea As NumeroParcela,         ")
@@ -325,8 +325,8 @@ Namespace Boletos
                 sql.AppendLine("            ISNULL(CCorrente.DiasExpiracaoBoleto_banco, ConfigEmpresas.Valor_cfg) AS DiasExpiracaoBoleto ")
                 sql.AppendLine("    FROM    Boleto                                                                      ")
 
-                ' Any tipo other than ContaReceber reads proposal links.
-                If tipo = EnumeradoresBoleto.TipoBoleto.ContaReceber Then
+                ' Any tipo other than Venda reads proposal links.
+                If tipo = EnumeradoresBoleto.TipoBoleto.Venda Then
                     sql.AppendLine("                  INNER JOIN (														")
                     sql.AppendLine("                           SELECT RecebAuto.SeuNum_Rea AS SeuNumero,				")
                     sql.AppendLine("                                  RecebAuto.Banco_Rea AS Banco,						")
@@ -377,7 +377,7 @@ Namespace Boletos
                 ' The company setting read depends on the slip kind. A company lacking that
                 ' configuration row drops all its slips, even when the bank account sets expiry
                 ' days.
-                sql.AppendLine("                    AND ConfigEmpresas.Configuracao_cfg =  " & IIf(tipo = EnumeradoresBoleto.TipoBoleto.ContaReceber, "'WExcluiBoletoExpirado'", "'WExcluiBoletoPropostaExpirado'"))
+                sql.AppendLine("                    AND ConfigEmpresas.Configuracao_cfg =  " & IIf(tipo = EnumeradoresBoleto.TipoBoleto.Venda, "'WExcluiBoletoExpirado'", "'WExcluiBoletoPropostaExpirado'"))
                 ' A zero from the account disables expiry even when the company sets days. For
                 ' example, account 0 and company 30 leaves the slip out. Account NULL and company
                 ' 0 also leaves it out.

@@ -8,6 +8,14 @@ Partial Public Class GerBoleto
 #Region " Métodos "
 
     ''' <summary>
+    ''' OrigemBoleto_bol: 0 slips of receivables (RecebAuto), as GerBoleto.ConsultarBoletoSemVinc
+    ''' reads it.
+    ''' </summary>
+    Private Enum OrigemBoleto
+        OrigemCartaCredito = 0
+    End Enum
+
+    ''' <summary>
     ''' Deletes slip message details whose slip is not linked to a receivable or proposal; the rule
     ''' depends on tipoBoleto.
     ''' </summary>

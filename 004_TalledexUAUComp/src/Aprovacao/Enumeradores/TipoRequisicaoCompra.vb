@@ -8,5 +8,7 @@ Namespace Aprovacao.Enumeradores
 Public Enum TipoRequisicaoCompra
     Material = 1
     Servicos
+    ' A freight requisition is ordered as a service requisition.
+    ServicoFrete = 2
 End Enum
 End Namespace

@@ -385,6 +385,13 @@ Namespace UAU.DAL
             DefaultView.Delete(UAUADODB.AffectEnum.adAffectCurrent)
         End Sub
 
+        ''' <summary>Deletes every loaded row from the table (marks them all and saves).</summary>
+        Public Overridable Sub DeleteAll()
+            If Not IsOpen Then Return
+            DefaultView.Delete(UAUADODB.AffectEnum.adAffectAll)
+            Save()
+        End Sub
+
         ''' <summary>Marks the pending changes of DefaultView as written, without writing them.</summary>
         Public Sub AcceptChanges(Optional ByVal affect As UAUADODB.AffectEnum = UAUADODB.AffectEnum.adAffectAll)
             If IsOpen Then _view.UpdateBatch(affect)

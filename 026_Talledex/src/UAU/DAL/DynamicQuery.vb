@@ -28,6 +28,11 @@ Namespace UAU.DAL
                 Return Add(JoinedTable, "", JoinType, False)
             End Function
 
+            ''' <summary>Joins the table of JoinedEntity (its QuerySource), found afterwards by that name.</summary>
+            Public Overloads Function Add(ByVal JoinedEntity As BusinessEntity, Optional ByVal JoinType As JoinParameter.enumJoinType = JoinParameter.enumJoinType.InnerJoin) As JoinParameter
+                Return Add(JoinedEntity.QuerySource, JoinType)
+            End Function
+
             ''' <summary>
             ''' With IsExpression, JoinedTable is a SELECT (or a table function call) joined as a
             ''' derived table under JoinedAlias.

@@ -1239,6 +1239,7 @@ Public Module UAUADODBUtil
         ConnectionString = 1
         parcelas = 1
         InfoUAU = 1
+        INFOUAU_ADM = 1
         ConnStringVSFiltro = 1
         UAUAPI = 1
         PrincipalWebServer = 2
