@@ -427,4 +427,20 @@ Public Const tempAtualizacaoPlanejamento As String = "#tabtempimportplan"
         PorContaCorrrente
     End Enum
 
+    ''' <summary>
+    ''' Approval type (AprovEmpresa.Tipo_ApEmp) of the company's contract structure, 0 as in
+    ''' EnTipoAprovacaoDepto.ContratoServMat.
+    ''' </summary>
+    Public Enum Organizacao
+        Empresa = 0
+    End Enum
+
+    ''' <summary>
+    ''' AprovEmpresa.NumEstruturaAprovacao_ApEmp: 0 (or NULL) when no value-band structure is set,
+    ''' so approval goes by department.
+    ''' </summary>
+    Public Enum EstruturaAprovacao
+        NaoDefinida = 0
+    End Enum
+
 End Class

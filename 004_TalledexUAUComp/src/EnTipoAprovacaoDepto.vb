@@ -39,3 +39,20 @@ Public Enum EnTipoAprovacao
     FaturamentoDireto = 11
 
 End Enum
+
+''' <summary>
+''' State of a purchase order item in ItensCot_temp.Confirmado_temp: 0 while it waits for
+''' approval, 1 once confirmed.
+''' </summary>
+Public Enum EnumFlagPedido
+    EmAprovacao = 0
+    Confirmado = 1
+End Enum
+
+''' <summary>
+''' Approval type of an obra's own structure (AprovEmpresa.Tipo_ApEmp); service orders share the
+''' purchase order structure, 1.
+''' </summary>
+Public Enum EnumAprovadorDeObras
+    Servico = 1
+End Enum

@@ -4,6 +4,8 @@
 Public Enum EnTipoLancamentoPS
     Manual
     Automatico
+    ''' <summary>The monthly launch, type 1, which is the automatic one.</summary>
+    Mensalista = Automatico
     Coparticipacao
     Empresa
 End Enum

@@ -10,4 +10,5 @@ Public Enum EnumPermissaoUAU
     Alteracao = 16
     Exclusao = 32
     Autorizacao_Aprovacao = 64
+    Coordenador = 128
 End Enum

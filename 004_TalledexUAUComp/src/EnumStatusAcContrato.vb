@@ -8,3 +8,10 @@ Public Enum EnumStatusAcContrato
     StaNaoMedido = 3
     StaTodos = 4
 End Enum
+
+''' <summary>
+''' Status_aec of a contract follow-up as the FVS sets it: 1 once it is approved (conforming).
+''' </summary>
+Public Enum EnumStatusAcompanhamento
+    Aprovado = 1
+End Enum

@@ -37,6 +37,16 @@ Public Class EnumeradoresGerais
     End Enum
 
     ''' <summary>
+    ''' eSocial codes kept as text, as their columns store them.
+    ''' </summary>
+    Public Class Esocial
+        ''' <summary>TipoLotacao_LotTrib: the codes of the tax allocation types table.</summary>
+        Public Class TipoLotacaoTributaria
+            Public Const ObraDeConstrucaoCivilEmpreitadaParcialOuSubEmpreitada As String = "02"
+        End Class
+    End Class
+
+    ''' <summary>
     ''' Zero is Ativo, so an unset field of this type reads as an active employee.
     ''' </summary>
     Public Enum SituacaoFuncionario

@@ -77,7 +77,7 @@ Partial Public Class GerAprovacao
                 If bConsultarPendentesUauHomolog Then
                     ' The request is matched by Num_Sap. FindIndex returns -1 when no entry
                     ' exists, and the first match when several do.
-                    posicao = lstAprovados.FindIndex(Function(f) f.Num_Sap = procAprovacao.Num_Sap)
+                    posicao = lstAprovados.FindIndex(Function(f) f.NumeroSolicitacaoAprovPl = procAprovacao.Num_Sap)
                     ' VB gives And and AndAlso the same precedence and evaluates them left to
                     ' right. This reads as (posicao > -1 And Pendentes) AndAlso (...), so when
                     ' posicao is -1 the AndAlso stops before lstAprovados(-1) is indexed. Turning
@@ -462,6 +462,13 @@ Partial Public Class GerAprovacao
         End Try
     End Function
 
+
+    ''' <summary>
+    ''' True when one of the user's placements has the step's department and cargo.
+    ''' </summary>
+    Private Function CoincideCargoCodigoEntidades(ByVal codigoEmpresa As Short, ByVal codigoDepartamento As String, ByVal codigoCargo As String, ByVal listaDepartamentos As List(Of DepartamentoCargoUsuario)) As Boolean
+        Return listaDepartamentos.Any(Function(lotacao) lotacao.codDepto = codigoDepartamento AndAlso lotacao.codCargo = codigoCargo)
+    End Function
 
     Private Class DepartamentoCargoUsuario
 

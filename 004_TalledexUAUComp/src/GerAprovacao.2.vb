@@ -70,7 +70,7 @@ Partial Public Class GerAprovacao
 
             Dim retornoEnvioEmail As ResultadoExecucao
 
-            For Each usuario In listaUsuariosAprovou
+            For Each usuario As UsuariosInfo In listaUsuariosAprovou
 
                 ' The comparison ignores case, so every row for the rejecting login is
                 ' skipped. The FindIndex above is case-sensitive, so a case mismatch leaves
@@ -296,7 +296,7 @@ Partial Public Class GerAprovacao
                 Dim listaSemCargoSemDepartamento As List(Of DtoDepartamento)
                 ' If any step has neither a department nor a role, the whole structure is
                 ' treated as unusable and an empty list is returned.
-                listaSemCargoSemDepartamento = listaDepartamento.Where(Function(usr) usr.DepartamentoAprovacao = Nothing AndAlso usr.CargoAprovacao = Nothing).ToList
+                listaSemCargoSemDepartamento = listaDepartamento.Where(Function(usr) usr.CodigoDepartamento = Nothing AndAlso usr.CodigoCargo = Nothing).ToList
 
                 If listaSemCargoSemDepartamento.Count > 0 Then
                     Return listaRetorno
@@ -455,7 +455,7 @@ Partial Public Class GerAprovacao
                     Dim classeAprovacao As New DtoDadosAprovacaoPedidoCompra
                     ' The extra argument tells the shared purchase-order class to act on
                     ' extrapolated orders rather than ordinary ones.
-                    resultado = classeAprovacao.ExcluirAprovacaoNaoConcluidaPorObra(codigoEmpresa, codigoObra, EnTipoProcessoAprovacao.Pedidoextrapolado)
+                    resultado = classeAprovacao.ExcluirAprovacaoNaoConcluidaPorObra(codigoEmpresa, codigoObra, EnTipoAprovacao.Pedidoextrapolado)
                 Case EnTipoAprovacao.RequisicaoCompra
                     Dim classeAprovacao As New DtoDadosAprovacaoRequisicaoCompra
                     resultado = classeAprovacao.ExcluirAprovacaoNaoConcluidaPorObra(codigoEmpresa, codigoObra)

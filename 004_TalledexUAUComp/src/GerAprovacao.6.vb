@@ -39,23 +39,23 @@ Partial Public Class GerAprovacao
                 .Query.AddResultColumn(Usuarios.ColumnNames.Cod_cad)
                 .Query.AddResultColumn(Usuarios.ColumnNames.Descr_cad)
 
-                .Joins.Add(Usuarios.Joins.UsrLot, JoinParameter.enumJoinType.InnerJoin)
-                .Joins(Usuarios.Joins.UsrLot).Login_usr.JoinColumn = UsrLot.ColumnNames.User_ul
+                .Joins.Add(Usuarios.Relations.UsrLot, JoinParameter.enumJoinType.InnerJoin)
+                .Joins(Usuarios.Relations.UsrLot).Login_usr.JoinColumn = UsrLot.ColumnNames.User_ul
 
 
-                .Joins.Add(Usuarios.Joins.AprovEmpDepartamento, JoinParameter.enumJoinType.InnerJoin)
-                .Joins(Usuarios.Joins.AprovEmpDepartamento).AddJoinCondition(.Joins(Usuarios.Joins.UsrLot), UsrLot.Parameters.Depto_ul, WhereParameter.Operand.Equal).JoinColumn = AprovEmpDepartamento.ColumnNames.CodDep_ApEmpDep
+                .Joins.Add(Usuarios.Relations.AprovEmpDepartamento, JoinParameter.enumJoinType.InnerJoin)
+                .Joins(Usuarios.Relations.AprovEmpDepartamento).AddJoinCondition(.Joins(Usuarios.Relations.UsrLot), UsrLot.Parameters.Depto_ul, WhereParameter.Operand.Equal).JoinColumn = AprovEmpDepartamento.ColumnNames.CodDep_ApEmpDep
 
 
-                .Joins.Add(Usuarios.Joins.Departamentos, JoinParameter.enumJoinType.InnerJoin)
-                .Joins(Usuarios.Joins.Departamentos).AddJoinCondition(.Joins(Usuarios.Joins.AprovEmpDepartamento), AprovEmpDepartamento.Parameters.CodDep_ApEmpDep, WhereParameter.Operand.Equal).JoinColumn = Departamentos.ColumnNames.Cod_cad
+                .Joins.Add(Usuarios.Relations.Departamentos, JoinParameter.enumJoinType.InnerJoin)
+                .Joins(Usuarios.Relations.Departamentos).AddJoinCondition(.Joins(Usuarios.Relations.AprovEmpDepartamento), AprovEmpDepartamento.Parameters.CodDep_ApEmpDep, WhereParameter.Operand.Equal).JoinColumn = Departamentos.ColumnNames.Cod_cad
 
-                .Joins.Add(Usuarios.Joins.AprovEmpresa, JoinParameter.enumJoinType.InnerJoin)
-                .Joins(Usuarios.Joins.AprovEmpresa).AddJoinCondition(.Joins(Usuarios.Joins.AprovEmpDepartamento), AprovEmpDepartamento.Parameters.Num_ApEmpDep, WhereParameter.Operand.Equal).JoinColumn = AprovEmpresa.ColumnNames.Num_ApEmp
+                .Joins.Add(Usuarios.Relations.AprovEmpresa, JoinParameter.enumJoinType.InnerJoin)
+                .Joins(Usuarios.Relations.AprovEmpresa).AddJoinCondition(.Joins(Usuarios.Relations.AprovEmpDepartamento), AprovEmpDepartamento.Parameters.Num_ApEmpDep, WhereParameter.Operand.Equal).JoinColumn = AprovEmpresa.ColumnNames.Num_ApEmp
 
 
                 .Joins.Add($"SELECT * FROM fn_ListEmpObr('{empresaObraSql}',',')", "EmpObras", JoinParameter.enumJoinType.InnerJoin, True)
-                .Joins("EmpObras").AddJoinCondition(.Joins(Usuarios.Joins.AprovEmpresa), AprovEmpresa.Parameters.Empresa_ApEmp, WhereParameter.Operand.Equal).JoinColumn = "Empresa"
+                .Joins("EmpObras").AddJoinCondition(.Joins(Usuarios.Relations.AprovEmpresa), AprovEmpresa.Parameters.Empresa_ApEmp, WhereParameter.Operand.Equal).JoinColumn = "Empresa"
 
                 .Where.Status_usr.Value = 0
                 .Where.Status_usr.UseParameter = False
@@ -97,30 +97,30 @@ Partial Public Class GerAprovacao
                 .Query.AddResultColumn(Usuarios.ColumnNames.Cod_cad)
                 .Query.AddResultColumn(Usuarios.ColumnNames.Descr_cad)
 
-                .Joins.Add(Usuarios.Joins.UsrLot, JoinParameter.enumJoinType.InnerJoin)
-                .Joins(Usuarios.Joins.UsrLot).Login_usr.JoinColumn = UsrLot.ColumnNames.User_ul
+                .Joins.Add(Usuarios.Relations.UsrLot, JoinParameter.enumJoinType.InnerJoin)
+                .Joins(Usuarios.Relations.UsrLot).Login_usr.JoinColumn = UsrLot.ColumnNames.User_ul
 
-                .Joins.Add(Usuarios.Joins.FaixaAprovDepartamento, JoinParameter.enumJoinType.InnerJoin)
-                .Joins(Usuarios.Joins.FaixaAprovDepartamento).AddJoinCondition(.Joins(Usuarios.Joins.UsrLot), UsrLot.Parameters.Depto_ul, WhereParameter.Operand.Equal).JoinColumn = FaixaAprovDepartamento.ColumnNames.CodCadDepartamentos_fApDep
+                .Joins.Add(Usuarios.Relations.FaixaAprovDepartamento, JoinParameter.enumJoinType.InnerJoin)
+                .Joins(Usuarios.Relations.FaixaAprovDepartamento).AddJoinCondition(.Joins(Usuarios.Relations.UsrLot), UsrLot.Parameters.Depto_ul, WhereParameter.Operand.Equal).JoinColumn = FaixaAprovDepartamento.ColumnNames.CodCadDepartamentos_fApDep
                 ' The range department must match both the department and the position of the
                 ' user's lot.
-                .Joins(Usuarios.Joins.FaixaAprovDepartamento).AddJoinCondition(.Joins(Usuarios.Joins.UsrLot), UsrLot.Parameters.Cargo_ul, WhereParameter.Operand.Equal).JoinColumn = FaixaAprovDepartamento.ColumnNames.CodCadCargos_fApDep
+                .Joins(Usuarios.Relations.FaixaAprovDepartamento).AddJoinCondition(.Joins(Usuarios.Relations.UsrLot), UsrLot.Parameters.Cargo_ul, WhereParameter.Operand.Equal).JoinColumn = FaixaAprovDepartamento.ColumnNames.CodCadCargos_fApDep
 
-                .Joins.Add(Usuarios.Joins.Departamentos, JoinParameter.enumJoinType.InnerJoin)
-                .Joins(Usuarios.Joins.Departamentos).AddJoinCondition(.Joins(Usuarios.Joins.FaixaAprovDepartamento), FaixaAprovDepartamento.Parameters.CodCadDepartamentos_fApDep, WhereParameter.Operand.Equal).JoinColumn = Departamentos.ColumnNames.Cod_cad
+                .Joins.Add(Usuarios.Relations.Departamentos, JoinParameter.enumJoinType.InnerJoin)
+                .Joins(Usuarios.Relations.Departamentos).AddJoinCondition(.Joins(Usuarios.Relations.FaixaAprovDepartamento), FaixaAprovDepartamento.Parameters.CodCadDepartamentos_fApDep, WhereParameter.Operand.Equal).JoinColumn = Departamentos.ColumnNames.Cod_cad
 
-                .Joins.Add(Usuarios.Joins.FaixaAprovacao, JoinParameter.enumJoinType.InnerJoin)
-                .Joins(Usuarios.Joins.FaixaAprovacao).AddJoinCondition(.Joins(Usuarios.Joins.FaixaAprovDepartamento), FaixaAprovDepartamento.Parameters.NumEstAp_fApDep, WhereParameter.Operand.Equal).JoinColumn = "NumEstAp_faixaAp"
+                .Joins.Add(Usuarios.Relations.FaixaAprovacao, JoinParameter.enumJoinType.InnerJoin)
+                .Joins(Usuarios.Relations.FaixaAprovacao).AddJoinCondition(.Joins(Usuarios.Relations.FaixaAprovDepartamento), FaixaAprovDepartamento.Parameters.NumEstAp_fApDep, WhereParameter.Operand.Equal).JoinColumn = "NumEstAp_faixaAp"
 
                 ' A range is identified by structure number plus range number.
-                .Joins(Usuarios.Joins.FaixaAprovacao).AddJoinCondition(.Joins(Usuarios.Joins.FaixaAprovDepartamento), FaixaAprovDepartamento.Parameters.NumFaixaAp_fApDep, WhereParameter.Operand.Equal).JoinColumn = "Num_FaixaAp"
+                .Joins(Usuarios.Relations.FaixaAprovacao).AddJoinCondition(.Joins(Usuarios.Relations.FaixaAprovDepartamento), FaixaAprovDepartamento.Parameters.NumFaixaAp_fApDep, WhereParameter.Operand.Equal).JoinColumn = "Num_FaixaAp"
 
-                .Joins.Add(Usuarios.Joins.AprovEmpresa, JoinParameter.enumJoinType.InnerJoin)
+                .Joins.Add(Usuarios.Relations.AprovEmpresa, JoinParameter.enumJoinType.InnerJoin)
                 ' AprovEmpresa reaches the range through its approval structure number.
-                .Joins(Usuarios.Joins.AprovEmpresa).AddJoinCondition(.Joins(Usuarios.Joins.FaixaAprovacao), FaixaAprovacao.Parameters.NumEstAp_faixaAp, WhereParameter.Operand.Equal).JoinColumn = "NumEstruturaAprovacao_ApEmp"
+                .Joins(Usuarios.Relations.AprovEmpresa).AddJoinCondition(.Joins(Usuarios.Relations.FaixaAprovacao), FaixaAprovacao.Parameters.NumEstAp_faixaAp, WhereParameter.Operand.Equal).JoinColumn = "NumEstruturaAprovacao_ApEmp"
 
                 .Joins.Add($"SELECT * FROM fn_ListEmpObr('{empresaObraSql}',',')", "EmpObras", JoinParameter.enumJoinType.InnerJoin, True)
-                .Joins("EmpObras").AddJoinCondition(.Joins(Usuarios.Joins.AprovEmpresa), AprovEmpresa.Parameters.Empresa_ApEmp, WhereParameter.Operand.Equal).JoinColumn = "Empresa"
+                .Joins("EmpObras").AddJoinCondition(.Joins(Usuarios.Relations.AprovEmpresa), AprovEmpresa.Parameters.Empresa_ApEmp, WhereParameter.Operand.Equal).JoinColumn = "Empresa"
 
                 .Where.Status_usr.Value = 0
                 .Where.Status_usr.UseParameter = False
@@ -159,11 +159,11 @@ Partial Public Class GerAprovacao
 
                 ' Left joins keep active users with no lot or department. Their Cod_cad and
                 ' Descr_cad come back NULL.
-                .Joins.Add(Usuarios.Joins.UsrLot, JoinParameter.enumJoinType.LeftJoin)
-                .Joins(Usuarios.Joins.UsrLot).Login_usr.JoinColumn = UsrLot.ColumnNames.User_ul
+                .Joins.Add(Usuarios.Relations.UsrLot, JoinParameter.enumJoinType.LeftJoin)
+                .Joins(Usuarios.Relations.UsrLot).Login_usr.JoinColumn = UsrLot.ColumnNames.User_ul
 
-                .Joins.Add(Usuarios.Joins.Departamentos, JoinParameter.enumJoinType.LeftJoin)
-                .Joins(Usuarios.Joins.Departamentos).AddJoinCondition(.Joins(Usuarios.Joins.UsrLot), UsrLot.Parameters.Depto_ul, WhereParameter.Operand.Equal).JoinColumn = Departamentos.ColumnNames.Cod_cad
+                .Joins.Add(Usuarios.Relations.Departamentos, JoinParameter.enumJoinType.LeftJoin)
+                .Joins(Usuarios.Relations.Departamentos).AddJoinCondition(.Joins(Usuarios.Relations.UsrLot), UsrLot.Parameters.Depto_ul, WhereParameter.Operand.Equal).JoinColumn = Departamentos.ColumnNames.Cod_cad
 
 
                 .Where.Status_usr.Value = 0
@@ -277,8 +277,8 @@ Partial Public Class GerAprovacao
                 .Query.AddResultColumn(JustificativaAprovacao.ColumnNames.TipoJus_JusAP)
                 .Query.AddResultColumn(JustificativasPadrao.ColumnNames.Descricao_jp)
 
-                .Joins.Add(JustificativaAprovacao.Joins.JustificativasPadrao, JoinParameter.enumJoinType.InnerJoin)
-                .Joins(JustificativaAprovacao.Joins.JustificativasPadrao).NumJustificativaPadrao_JusAp.JoinColumn = JustificativasPadrao.ColumnNames.Num_jp
+                .Joins.Add(JustificativaAprovacao.Relations.JustificativasPadrao, JoinParameter.enumJoinType.InnerJoin)
+                .Joins(JustificativaAprovacao.Relations.JustificativasPadrao).NumJustificativaPadrao_JusAp.JoinColumn = JustificativasPadrao.ColumnNames.Num_jp
 
                 .Where.Num_JusAp.Value = numJust
 

@@ -291,7 +291,7 @@ Inherits DtoAprovacao
                             If numEstFaixaValor = 0 Then
                                 resultado.Sucesso = listaEstruturaDeAprovacao.Any(Function(dpto) (From RecordUser In listaDepartamentos Where RecordUser.codDepto = dpto.CodigoDepartamento).Any)
                             Else
-                                resultado.Sucesso = listaEstruturaDeAprovacao.Any(Function(dpto) CoincideCargoCodigoEntidades(dpto.CodigoEntidadeEmpresa,
+                                resultado.Sucesso = listaEstruturaDeAprovacao.Any(Function(dpto) CoincideCargoCodigoEntidades(dpto.CodigoEmpresa,
                                                                                                                       dpto.CodigoDepartamento,
                                                                                                                       dpto.CodigoCargo,
                                                                                                                       listaDepartamentos))

@@ -17,4 +17,20 @@ Partial Public Class GerAprovacaoPlanejamento
         FechamentoCompra = 1
     End Enum
 
+    ''' <summary>
+    ''' Where a planning approval request is raised from, as stored in Origem_sap: a purchase
+    ''' closing (quotation) is 1, an addition to a payment process instalment is 15.
+    ''' </summary>
+    Enum OrigemProcesso
+        Cotacao = 1
+        EntradaPorConsulta = 15
+    End Enum
+
+    ''' <summary>
+    ''' StatusAprovacao_sap of a request: 0 while it waits for approval.
+    ''' </summary>
+    Enum TipoStatusAprovacao
+        Pendente = 0
+    End Enum
+
 End Class

@@ -299,6 +299,20 @@ Partial Public Class GerAprovacaoPlanejamento
 
     End Function
 
+    ''' <summary>
+    ''' The highest request number (Num_sap), 0 when there is none.
+    ''' </summary>
+    Public Function getMaxCodigoSolicitacao() As Integer
+        Dim solicitacaoAprovacaoPlanejamento As New SolicitacaoAprovacaoPlanejamento
+        Try
+            solicitacaoAprovacaoPlanejamento.Query.AddResultColumn("ISNULL(MAX(Num_sap),0)", "Num_sap")
+            solicitacaoAprovacaoPlanejamento.Query.Load()
+            Return CInt(solicitacaoAprovacaoPlanejamento.GetColumn("Num_sap"))
+        Catch ex As Exception
+            Throw
+        End Try
+    End Function
+
     Public Function AlterarSolicitacaoAprovacaoPlanejamento(infoSolicitacaoAprovacaoPlanejamento As SolicitacaoAprovacaoPlanejamentoInfo) As ResultadoExecucao
 
         Dim Resultado As New ResultadoExecucao
@@ -321,6 +335,28 @@ Partial Public Class GerAprovacaoPlanejamento
         End Try
 
     End Function
+
+    ''' <summary>
+    ''' Sets the request's cost impact to the sum of the requested values of the items it still
+    ''' holds, 0 when it has none.
+    ''' </summary>
+    Public Sub AtualizarValorImpactoCustoSolicitacaoAprovacao(ByVal numSolicitacao As Integer)
+        Dim solicitacaoAprovacaoPlanejamento As New SolicitacaoAprovacaoPlanejamento
+        Dim parametros As New System.Collections.Specialized.ListDictionary
+        Dim strSQL As New StringBuilder
+        Try
+            parametros.Add(SolicitacaoAprovacaoPlanejamento.Parameters.Num_sap, numSolicitacao)
+            With strSQL
+                .Append("UPDATE SolicitacaoAprovacaoPlanejamento ")
+                .Append("SET ValorImpactoCustoObra_sap = (SELECT ISNULL(SUM(ValorSolicitado_isap), 0) ")
+                .Append("FROM ItensSolicitacaoAprovacaoPlanejamento WHERE NumSap_isap = Num_sap) ")
+                .AppendFormat("WHERE Num_sap = {0}", SolicitacaoAprovacaoPlanejamento.Parameters.Num_sap.Name)
+            End With
+            solicitacaoAprovacaoPlanejamento.ExecuteSql(strSQL.ToString, parametros, UAUADODB.CommandTypeEnum.adCmdText)
+        Catch ex As Exception
+            Throw
+        End Try
+    End Sub
 
     Public Function ExcluirSolicitacaoAprovacaoPlanejamento(ByVal InfoSolicitacaoAprovacaoPlanejamento As SolicitacaoAprovacaoPlanejamentoInfo) As ResultadoExecucao
 

@@ -11,6 +11,32 @@ Imports System.Web.Services.Protocols
 Partial Public Class GerAprovacaoPlanejamento
 
 
+    Public Function InserirItensSolicitacaoAprovacaoPlanejamento(ByVal InfoItensSolicitacaoAprovacaoPlanejamento As ItensSolicitacaoAprovacaoPlanejamentoInfo) As ResultadoExecucao
+        Dim Retorno As New ResultadoExecucao
+        Dim itensSolicAprovPl As New ItensSolicitacaoAprovacaoPlanejamento()
+        Retorno.Sucesso = False
+        Try
+            itensSolicAprovPl.Insert(InfoItensSolicitacaoAprovacaoPlanejamento)
+            Retorno.Sucesso = True
+            Return Retorno
+        Catch ex As Exception
+            Throw
+        End Try
+    End Function
+
+    Public Function AlterarItensSolicitacaoAprovacaoPlanejamento(ByVal InfoItensSolicitacaoAprovacaoPlanejamento As ItensSolicitacaoAprovacaoPlanejamentoInfo) As ResultadoExecucao
+        Dim Retorno As New ResultadoExecucao
+        Dim itensSolicAprovPl As New ItensSolicitacaoAprovacaoPlanejamento()
+        Retorno.Sucesso = False
+        Try
+            itensSolicAprovPl.Alter(InfoItensSolicitacaoAprovacaoPlanejamento)
+            Retorno.Sucesso = True
+            Return Retorno
+        Catch ex As Exception
+            Throw
+        End Try
+    End Function
+
     Public Function ExcluirItensSolicitacaoAprovacaoPlanejamento(ByVal InfoItensSolicitacaoAprovacaoPlanejamento As ItensSolicitacaoAprovacaoPlanejamentoInfo) As ResultadoExecucao
         Dim Retorno As New ResultadoExecucao
         Dim itensSolicAprovPl As New ItensSolicitacaoAprovacaoPlanejamento()

@@ -262,6 +262,19 @@ Partial Public Class GerAprovacaoPlanejamento
     End Sub
 
     ''' <summary>
+    ''' Gives the altered row the previous service quantity of the original row of the same
+    ''' service and month. With no such original row it keeps its own.
+    ''' </summary>
+    Private Sub VerificarQtdderDiferenteAprovacao(ByVal listaOriginal As List(Of Talledex.UAU.Comp.SolicitacaoPlanejamento.Classes.PlanejamentoModelo), ByVal itemAlterado As Talledex.UAU.Comp.SolicitacaoPlanejamento.Classes.PlanejamentoModelo)
+        Dim original = listaOriginal.Find(Function(x) x.EmpresaPl = itemAlterado.EmpresaPl AndAlso x.ObraPl = itemAlterado.ObraPl AndAlso
+                                              x.ProdutoPl = itemAlterado.ProdutoPl AndAlso x.ContratoPl = itemAlterado.ContratoPl AndAlso
+                                              x.ItemPl = itemAlterado.ItemPl AndAlso x.CompPl = itemAlterado.CompPl AndAlso x.MesPl = itemAlterado.MesPl)
+        If original IsNot Nothing Then
+            itemAlterado.QtdeServAnterior = original.QtdeServAnterior
+        End If
+    End Sub
+
+    ''' <summary>
     ''' Fills the previous quantity, coefficient and price on the passed item from the original
     ''' plan and returns that same object. When no original row matches the five keys, those
     ''' fields keep their current values. TabelaExecucao is left pointing at the original table.
@@ -289,7 +302,7 @@ Partial Public Class GerAprovacaoPlanejamento
                                    Where I.ProdutoPl = infoItensAprovacao.Prod_isap AndAlso
                                          I.ContratoPl = infoItensAprovacao.Contrato_isap AndAlso
                                          I.ItemPl = infoItensAprovacao.Item_isap AndAlso
-                                         I.ComposicaoPl = infoItensAprovacao.Comp_isap AndAlso
+                                         I.CompPl = infoItensAprovacao.Comp_isap AndAlso
                                          I.InsumoPl = infoItensAprovacao.Ins_isap
                                    Select I)
             ' If several rows match, only the first one is used.

@@ -22,7 +22,7 @@ Partial Public Class GerBancoHoras
                 .QuantidadeHoras = Math.Abs(quantidade)
                 .NumBancoHoraSind = codBancoHoraSind
                 ' Entries generated on a union change are stored as closed by the system.
-                .Status = GerBancoHoras.enStatusBanco.FechadaSistema
+                .Status = GerBancoHoras.enStatusBanco.compensacaoMudancaSindicato
                 .usuario = usuario
                 .DataLancamento = Now
                 .HorasLanc = Int(qtdeSplitada(0))

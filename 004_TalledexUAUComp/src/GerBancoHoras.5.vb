@@ -106,7 +106,7 @@ Partial Public Class GerBancoHoras
                 .MesFolha = item.MesFolha,
                 .QuantidadeHoras = Math.Abs(RetornarQtdeHorasLancamento(InserirFormatacaoHoras(item.HorasMinutosLanc))),
                 .Tipo = RetornarTipoLancamento(RetornarQtdeHorasLancamento(InserirFormatacaoHoras(item.HorasMinutosLanc))),
-                .Status = enStatusBanco.Pendente,
+                .Status = enStatusBanco.saldoHoras,
                 .NumBancoHoraSind = item.NumBancoHoraSind,
                 .HorasLanc = RetornarHoras(InserirFormatacaoHoras(item.HorasMinutosLanc)),
                 .MinutosLanc = RetornarMinutos(InserirFormatacaoHoras(item.HorasMinutosLanc)),
@@ -164,9 +164,9 @@ Partial Public Class GerBancoHoras
         Try
             ' Zero is not positive, so a zero-hour entry is recorded as a debit.
             If qtdeHoras > 0 Then
-                Return enTipoLanc.Credito
+                Return enTipoLancamento.Credito
             Else
-                Return enTipoLanc.Debito
+                Return enTipoLancamento.Debito
             End If
         Catch ex As Exception
             Throw ex
@@ -548,9 +548,9 @@ Partial Public Class GerBancoHoras
             ' give (2 - 0.5) - (-1) = 2.5.
             For intContador As Integer = 1 To banco.RowCount
 
-                If banco.StatusBanco_CapRhBH = enStatusBanco.Pendente Then
+                If banco.StatusBanco_CapRhBH = enStatusBanco.saldoHoras Then
 
-                    If banco.TipoLanc_CapRhBH = enTipoLanc.Credito Then
+                    If banco.TipoLanc_CapRhBH = enTipoLancamento.Credito Then
                         qtdeHorasCredito += banco.Quantidade_CapRhBH
                     Else
                         qtdeHorasCredito -= banco.Quantidade_CapRhBH
@@ -558,7 +558,7 @@ Partial Public Class GerBancoHoras
 
                 Else
 
-                    If banco.TipoLanc_CapRhBH = enTipoLanc.Credito Then
+                    If banco.TipoLanc_CapRhBH = enTipoLancamento.Credito Then
                         qtdeHorasDebito -= banco.Quantidade_CapRhBH
                     Else
                         qtdeHorasDebito += banco.Quantidade_CapRhBH

@@ -77,4 +77,13 @@ Partial Public Class GerBancoHoras
         debito = 1
     End Enum
 
+    ''' <summary>
+    ''' The origem codes MontaComentarioDeAlteracaoDoBH takes: 1 the hour bank's settings, 2 the
+    ''' union's settings.
+    ''' </summary>
+    Public Enum enumTipoBancoHora As Integer
+        Profissional = 1
+        Sindical = 2
+    End Enum
+
 End Class

@@ -486,7 +486,7 @@ Partial Public Class GerCat : Implements IDisposable
                 Dim objCapacitacao As New Repositorio.CapacitacaoRH
                 With objCapacitacao
                     .Where.Funcionario_CapRH.Operator = WhereParameter.Operand.Equal
-                    .Where.Funcionario_CapRH.Value = Repositorio.CapacitacaoRH.SimNao.Sim
+                    .Where.Funcionario_CapRH.Value = Repositorio.EnumSimNao.Sim
                     .Where.Funcionario_CapRH.UseParameter = False
                     repCAT.Query.AddWhereParemeter(.Where.Funcionario_CapRH)
                 End With

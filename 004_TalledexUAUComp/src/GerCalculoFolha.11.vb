@@ -71,7 +71,7 @@ Partial Public Class GerCalculoFolha
         sql.AppendLine(String.Format("      AND YEAR(DataFolha_DTer) = {0}", DataFolha.Year))
         ' The IN list is the comma-joined list of fixed event codes returned by GetEventosFixos.
         ' Changing that separator argument would break the SQL.
-        sql.AppendLine(String.Format("      AND CodProvDesc_PDDTer   IN({0})", New GerProventoDesconto().GetEventosFixos(Enumeradores.EventoFixoProvDescDTer.DecTerc13Salario, False, ",")))
+        sql.AppendLine(String.Format("      AND CodProvDesc_PDDTer   IN({0})", New GerProventoDesconto().GetEventosFixos(EnProventoDesconto.ENUM_TIPOEVENTO.DecTerc, False, ",")))
 
         Using oDecTer As New Repositorio.DecimoTerceiro()
             oDecTer.LoadFromSqlRepository(sql.ToString)

@@ -101,7 +101,7 @@ Partial Public Class GerCalculoFolha
             Using _Calculo As New Repositorio.Calculo
                 _Calculo.CarregarPorEmpresaFuncionario(_Empresa, _CodigoFuncionario)
 
-                If _Calculo.ToList.Exists(Function(x) (x.DataFolha_Cal = _DataInicio)) Then
+                If _Calculo.ToList(Of CalculoInfo).Exists(Function(x) (x.DataFolha_Cal = _DataInicio)) Then
                     ExistemRegistrosNasTabelas &= " *** Cálculo" & vbNewLine
                 End If
             End Using
@@ -109,7 +109,7 @@ Partial Public Class GerCalculoFolha
             Using _CalculoMes As New Repositorio.CalculoMes
                 _CalculoMes.CarregarPorEmpresaFuncionario(_Empresa, _CodigoFuncionario)
 
-                If _CalculoMes.ToList.Exists(Function(x) (x.DataFolha_CalMes = _DataInicio)) Then
+                If _CalculoMes.ToList(Of CalculoMesInfo).Exists(Function(x) (x.DataFolha_CalM = _DataInicio)) Then
                     ExistemRegistrosNasTabelas &= " *** Cálculo Mês" & vbNewLine
                 End If
             End Using
@@ -117,7 +117,7 @@ Partial Public Class GerCalculoFolha
             Using _Ferias As New Repositorio.Ferias
                 _Ferias.CarregarPorEmpresaFuncionario(_Empresa, _CodigoFuncionario)
 
-                If _Ferias.ToList.Exists(Function(x) (x.DataFolha_Fer = _DataInicio)) Then
+                If _Ferias.ToList(Of FeriasInfo).Exists(Function(x) (x.DataPgto_Fer = _DataInicio)) Then
                     ExistemRegistrosNasTabelas &= " *** Férias" & vbNewLine
                 End If
             End Using
@@ -125,7 +125,7 @@ Partial Public Class GerCalculoFolha
             Using _DecimoTerceiro As New Repositorio.DecimoTerceiro
                 _DecimoTerceiro.CarregarPorEmpresaFuncionario(_Empresa, _CodigoFuncionario)
 
-                If _DecimoTerceiro.ToList.Exists(Function(x) (x.DataFolha_DecTer = _DataInicio)) Then
+                If _DecimoTerceiro.ToList(Of DecimoTerceiroInfo).Exists(Function(x) (x.DataFolha_DTer = _DataInicio)) Then
                     ExistemRegistrosNasTabelas &= " *** Décimo Terceiro" & vbNewLine
                 End If
             End Using
@@ -133,7 +133,7 @@ Partial Public Class GerCalculoFolha
             Using _AdiantamentoQuinz As New Repositorio.AdiantamentoQuinz
                 _AdiantamentoQuinz.CarregarPorEmpresaFuncionario(_Empresa, _CodigoFuncionario)
 
-                If _AdiantamentoQuinz.ToList.Exists(Function(x) (x.DataFolha_AdQ = _DataInicio)) Then
+                If _AdiantamentoQuinz.ToList(Of AdiantamentoQuinzInfo).Exists(Function(x) (x.DataFolha_AdQ = _DataInicio)) Then
                     ExistemRegistrosNasTabelas &= " *** Adiantamento Quinzenal" & vbNewLine
                 End If
             End Using
@@ -143,7 +143,7 @@ Partial Public Class GerCalculoFolha
 
                 ' For terminations the comparison uses DataSefip_Res, which matches only when it
                 ' is stored as the first day of the month.
-                If _Rescisao.ToList.Exists(Function(x) (x.DataSefip_Res = _DataInicio)) Then
+                If _Rescisao.ToList(Of RescisaoInfo).Exists(Function(x) (x.DataSefip_Res = _DataInicio)) Then
                     ExistemRegistrosNasTabelas &= " *** Rescisão" & vbNewLine
                 End If
             End Using

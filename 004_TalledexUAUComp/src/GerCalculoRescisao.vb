@@ -541,7 +541,7 @@ Public Class GerCalculoRescisao
             Dim objUltimaReintegracao As Reintegracao = objGerCalculoReintegracao.ConsultarReintegracaoPorNumeroCapRH(CStr(numCapRH))
             ' Sorted by return date descending so the latest reinstatement comes first before
             ' DataRetorno_Reint is read.
-            objUltimaReintegracao.Sort = String.Format("{0} DESC", objUltimaReintegracao.Columns.DataRetorno_Reint)
+            objUltimaReintegracao.Sort = String.Format("{0} DESC", objUltimaReintegracao.ColumnNamesCOM.DataRetorno_Reint)
 
             ' A termination on the return day itself is accepted.
             If objUltimaReintegracao.RowCount > 0 AndAlso dataRescisao < objUltimaReintegracao.DataRetorno_Reint Then

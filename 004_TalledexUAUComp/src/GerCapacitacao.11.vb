@@ -321,7 +321,7 @@ Partial Public Class GerCapacitacao
                 .AppendLine("        ON IE_End.CodPes_pend = IE.cod_pes")
                 ' Only the residential address of the institution is joined. Without one, all
                 ' address columns come back NULL.
-                .AppendLine(String.Format("      AND IE_End.Tipo_pend = {0}", GerEndereco.Tipo.Residencial.GetHashCode))
+                .AppendLine(String.Format("      AND IE_End.Tipo_pend = {0}", PesEndereco.TipoEndereco.Principal.GetHashCode))
                 .AppendLine(" LEFT JOIN Cidades")
                 .AppendLine("        ON Num_cid = IE_End.NumCid_pend ")
                 .AppendLine(" LEFT JOIN Nacao")
@@ -425,7 +425,7 @@ Partial Public Class GerCapacitacao
                 End If
 
                 'Atualizar tipo de admissao na capacitacao
-                If oResultadoExecucao.Sucesso And oTransferenciaInfo.TipoTrans_CapRhTra = TipoTrans.TransferenciaEntreEmpresas Then
+                If oResultadoExecucao.Sucesso And oTransferenciaInfo.TipoTrans_CapRhTra = EnTipoTransferencia.Sucessao Then
 
                     oCapacitacao = ConsultarCapRhContratoTrabalhoPorCodigo(oTransferenciaInfo.NumCapRH_CapRhTra).GetInfoData()
                     oCapacitacao.TpAdmissao_CapRhCT = oTransferenciaInfo.TipoAdmDestino_CapRhTra

@@ -90,4 +90,22 @@ Partial Public Class GerCapacitacao
         <Description("Transferência entre obras departamento (Gerencial)")> Gerencial = 2
     End Enum
 
+    ''' <summary>
+    ''' The situation filter of ConsultarCapacitacoesFuncionarios: Demitido takes dismissed
+    ''' employees, todos takes everyone, and any other value those not dismissed. todos is also
+    ''' the status that leaves AtInat_pes (0 or 1) unfiltered.
+    ''' </summary>
+    Public Enum enumSituacaoFunc
+        Demitido = 1
+        todos = 2
+    End Enum
+
+    ''' <summary>
+    ''' Funcionario_CapRH beyond its 0 (not an employee) and 1 (employee): 2 for a cancelled
+    ''' employee.
+    ''' </summary>
+    Public Enum enumSituacaoFunccionario As Byte
+        Cancelado = 2
+    End Enum
+
 End Class

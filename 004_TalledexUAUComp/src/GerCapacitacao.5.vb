@@ -192,7 +192,7 @@ Partial Public Class GerCapacitacao
                 Return matricula
             End If
 
-            lstCapRHTransferencia = objTransferencia.ToList()
+            lstCapRHTransferencia = objTransferencia.ToList(Of CapRHTransferenciaInfo)()
             ' The loop overwrites on every match without stopping, so the ordering decides which
             ' qualifying transfer's registration is returned. A transfer starting exactly on
             ' mesReferencia does not count, because the comparison is strict.
@@ -200,7 +200,7 @@ Partial Public Class GerCapacitacao
                 ForEach(
                 Sub(transferencia)
                     If transferencia.DataInicio_CapRhTra < mesReferencia Then
-                        matricula = transferencia.MatFunc_CapRhTra
+                        matricula = transferencia.MatriculaOrigem_CapRhTra
                     End If
                 End Sub)
 
@@ -237,7 +237,7 @@ Partial Public Class GerCapacitacao
                 Return admissao
             End If
 
-            lstCapRHTransferencia = objTransferencia.ToList()
+            lstCapRHTransferencia = objTransferencia.ToList(Of CapRHTransferenciaInfo)()
 
             ' Same overwrite rule as the registration lookup: the order and the strict less-than
             ' decide which transfer's admission type is kept.
@@ -245,7 +245,7 @@ Partial Public Class GerCapacitacao
                 ForEach(
                 Sub(transferencia)
                     If transferencia.DataInicio_CapRhTra < mesReferencia Then
-                        admissao = transferencia.tpAdmissao_CapRhTra
+                        admissao = transferencia.TipoAdmOrigem_CapRhTra
                     End If
                 End Sub)
 

@@ -20,7 +20,7 @@ Partial Public Class GerCapacitacao
             ' quote doubled, so it becomes an SQL string literal. For example, 123 becomes
             ' '123'.
             Dim listaCpf As List(Of String) = cpf.Where(Function(c) Not String.IsNullOrWhiteSpace(c)) _
-                                          .Select(Function(c) $"'{Replace(c, "'", "''")}'").ToList()
+                                          .Select(Function(c) $"'{Strings.Replace(c, "'", "''")}'").ToList()
 
             Dim datas As String = String.Join(",", listaCpf)
 
@@ -89,10 +89,10 @@ Partial Public Class GerCapacitacao
                                         {MontaCapRHEmpresa(numcapRH, CDate(var.Item4))}
                                     ) CapRHEmpresa ON CapacitacaoRH.Num_CapRH = CapRHEmpresa.NumCapRh_CapEmp
                                     INNER JOIN Empresas ON CapRhEmpresa.Empresa_CapEmp = Empresas.Codigo_emp
-                                    WHERE Pessoas.cpf_pes = '{Replace(var.Item2, "'", "''")}'
-                                       AND LEFT(Empresas.CGC_emp, 8) = '{Replace(var.Item1.Substring(0, 8), "'", "''")}'
+                                    WHERE Pessoas.cpf_pes = '{Strings.Replace(var.Item2, "'", "''")}'
+                                       AND LEFT(Empresas.CGC_emp, 8) = '{Strings.Replace(var.Item1.Substring(0, 8), "'", "''")}'
                                        AND CapRhEmpresa.DataFolha_CapEmp = {FormatarDataBD(CDate(var.Item4), False)}
-                                       AND CapacitacaoRH.MatFunc_CapRh = '{Replace(var.Item3, "'", "''")}'")
+                                       AND CapacitacaoRH.MatFunc_CapRh = '{Strings.Replace(var.Item3, "'", "''")}'")
 
                     oConsulta.loadDefaultView(sql.ToString)
 
@@ -145,10 +145,10 @@ Partial Public Class GerCapacitacao
                                         {MontaCapRHEmpresa(numcapRH, CDate(var.Item4))}
                                     ) CapRHEmpresa ON CapacitacaoRH.Num_CapRH = CapRHEmpresa.NumCapRh_CapEmp
                                     INNER JOIN Empresas ON CapRhEmpresa.Empresa_CapEmp = Empresas.Codigo_emp
-                                    WHERE Pessoas.cpf_pes = '{Replace(var.Item2, "'", "''")}'
-                                       AND LEFT(Empresas.CGC_emp, 8) = '{Replace(var.Item1.Substring(0, 8), "'", "''")}'
+                                    WHERE Pessoas.cpf_pes = '{Strings.Replace(var.Item2, "'", "''")}'
+                                       AND LEFT(Empresas.CGC_emp, 8) = '{Strings.Replace(var.Item1.Substring(0, 8), "'", "''")}'
                                        AND CapRhEmpresa.DataFolha_CapEmp = {FormatarDataBD(CDate(var.Item4), False)}
-                                       AND CapacitacaoRH.MatFunc_CapRh = '{Replace(var.Item3, "'", "''")}'")
+                                       AND CapacitacaoRH.MatFunc_CapRh = '{Strings.Replace(var.Item3, "'", "''")}'")
 
                     oConsulta.loadDefaultView(sql.ToString)
 
@@ -370,7 +370,7 @@ Partial Public Class GerCapacitacao
 
             ' The admission date is read before any field checks. It is used only by the
             ' fixed-term end-date comparison.
-            Dim dataadm = Me.BuscarCapacitacaoRHPorFuncionario(infoContratoTrab.NumCapRH_CapRhCT, teVinculacao.vinculacao_colaborador, teEstadoFuncional.ttDemitido).DtAdimissao_CapRH
+            Dim dataadm = Me.BuscarCapacitacaoRHPorFuncionario(infoContratoTrab.NumCapRH_CapRhCT).DtAdimissao_CapRH
 
             camposInvalidos = String.Empty
 

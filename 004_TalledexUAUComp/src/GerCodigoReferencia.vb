@@ -126,7 +126,7 @@ Public Class GerCodigoReferencia
             sql = String.Format("SELECT * FROM TabCodigoESocial WHERE Tipo_tces = {0} AND CodESocial_tces NOT IN ('{1}')",
                                 tipo, strGEM)
             'Executa sql
-            listaCodigoInfo = facade.ToList(sql)
+            listaCodigoInfo = facade.ToList(Of TabCodigoESocialInfo)(sql)
             'Caso exista codigos desatualizados, não atendendo a lista atual
             If listaCodigoInfo.Count > 0 Then
                 For Each codigo As TabCodigoESocialInfo In listaCodigoInfo

@@ -82,6 +82,23 @@ Partial Public Class GerConfiguracoesUAU
     End Function
 
     ''' <summary>
+    ''' The codes of every input category (CategoriasDeInsumo), separated by commas; an empty string
+    ''' when there is none.
+    ''' </summary>
+    Public Function RetornaTodasCatInsumos() As String
+        Dim dao As New SqlClientEntity
+        Dim rs As UAUADODB.Recordset = dao.ExecuteSql("SELECT Codigo_cger FROM CategoriasDeInsumo ORDER BY Codigo_cger")
+        Dim categorias As New List(Of String)
+        If rs IsNot Nothing Then
+            Do While Not rs.EOF
+                categorias.Add(rs.Fields("Codigo_cger").Value & "")
+                rs.MoveNext()
+            Loop
+        End If
+        Return String.Join(",", categorias)
+    End Function
+
+    ''' <summary>
     ''' Inclui a configuração geral, ou altera o valor da que já existe.
     ''' </summary>
     Public Sub GravarConfigGerais(ByVal item As String, ByVal configuracao As String, ByVal valor As String, Optional ByVal blnTransacao As Boolean = True)

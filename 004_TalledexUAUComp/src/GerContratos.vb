@@ -189,6 +189,21 @@ Public Class GerContratos
     End Function
 
     ''' <summary>
+    ''' True when the contract follow-up named by the FVS origin key ("ACOMPEXECCONTRATO
+    ''' acompanhamento-contrato-servico-obra-empresa") is already tied to a measurement (CodMed_aec).
+    ''' Any other origin gives False.
+    ''' </summary>
+    Public Function ExisteMedicaoParaAcompanhamento(ByVal origem As String) As Boolean
+        Const prefixo As String = "ACOMPEXECCONTRATO "
+        If origem Is Nothing OrElse Not origem.StartsWith(prefixo) Then Return False
+        Dim partes As String() = origem.Substring(prefixo.Length).Split("-"c)
+        Dim objAcomp As New AcompExecContrato
+        objAcomp.LoadByPrimaryKey(CInt(partes(0)), CInt(partes(1)), CShort(partes(partes.Length - 1)))
+        If objAcomp.RowCount = 0 OrElse objAcomp.IsColumnNull("CodMed_aec") Then Return False
+        Return objAcomp.CodMed_aec <> 0
+    End Function
+
+    ''' <summary>
     ''' The value of the advance already taken by measurements (sum of Valor_AdMed), 0 when none.
     ''' </summary>
     Public Function ConsultarTotalVincAdiantMedicaoPorEmpresaContratoENumAdiant(ByVal empresa As Short, ByVal contrato As Integer, ByVal numAdiant As Integer) As Double

@@ -696,8 +696,8 @@ Public Class GerESocialEventos
 
             'Buscando o registro existente da chave
             Select Case infoEventoPendente.AcaoEvento_evtp
-                Case EnumeradoresGerais.EnAcaoEsocial.Exclusao,
-                     EnumeradoresGerais.EnAcaoEsocial.Retificacao
+                Case EnumeradoresGerais.EnAcaoEventoESocial.Exclusao,
+                     EnumeradoresGerais.EnAcaoEventoESocial.Retificacao
                     oEventoConfirmado.LoadFromSqlRepository(RetornarConsultaBuscaUltimoRegistroDoEvento(infoEventoPendente.CodTipo_evtp,
                                                                                                         infoEventoPendente.IdRegistro_evtp,
                                                                                                         codigoEmpresa,

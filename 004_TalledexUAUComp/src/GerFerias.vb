@@ -1092,8 +1092,8 @@ Public Class GerFerias
             SQL.AppendLine("SELECT *")
             SQL.AppendLine("FROM Ferias ")
             SQL.AppendLine(String.Format("WHERE NumCapRH_Fer = {0}", numCapRh))
-            SQL.AppendLine(String.Format(" AND FeriasDefinit_Fer = {0}", CByte(Enumeradores.SimNao.Sim)))
-            SQL.AppendLine(String.Format("AND CalculoUmTerco_Fer = {0}", CByte(Enumeradores.SimNao.Nao)))
+            SQL.AppendLine(String.Format(" AND FeriasDefinit_Fer = {0}", CByte(enumSimNao.Sim)))
+            SQL.AppendLine(String.Format("AND CalculoUmTerco_Fer = {0}", CByte(enumSimNao.Nao)))
             SQL.AppendLine("ORDER BY DataAnoAq_Fer DESC, DataInicio_Fer DESC")
 
             RSferias = feriasObj.LoadSqlRecordset(SQL.ToString, Nothing, CommandTypeEnum.adCmdStoredProc)

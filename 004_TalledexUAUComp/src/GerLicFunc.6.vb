@@ -64,7 +64,7 @@ Partial Public Class GerLicFunc
                     If DateTime.Compare(DateAdd(DateInterval.Day, -1, rsLicFunc.Fields("DataIniPeriodo").Value), objCapacitacaoRH.DtAdimissao_CapRH) > 0 Then
                         'Validar se funcionário tem períodos aquisitivos anteriores e está colocando férias retroativas.
                         Using objFerias = New GerFerias
-                            listAquisicao = objFerias.BuscaAquisicoesFerias(oLicFunc.NumCapRH_LF).ToList
+                            listAquisicao = objFerias.BuscaAquisicoesFerias(oLicFunc.NumCapRH_LF).ToList(Of AqFeriasInfo)
 
                             ' Rejects when no registered acquisition period ends before the period
                             ' that loses vacation entitlement.

@@ -733,7 +733,7 @@ Public Class GerLotacaoTributaria
         Dim titulo As String = "Parametrizações anteriores:|Parametrizações atuais:"
 
         ' Only the fields in CamposParaComentariosTerceiros are compared.
-        Dim camposAlterados = Comp.ComparacaoObjetos.ComparaPropriedadesAlteradasDosObjetosDicionario(infoAtual, infoAnterior, CamposParaComentariosTerceiros, Chr(13) + Chr(10), 26, notificarSeAntigoNulo:=False)
+        Dim camposAlterados = Comp.ComparacaoObjetos.ComparaPropriedadesAlteradasDosObjetosDicionario(infoAtual, infoAnterior, CamposParaComentariosTerceiros, Chr(13) + Chr(10), 26)
         Dim dadosLOtacao As New LotacaoTributariaInfo
 
         If Not String.IsNullOrEmpty(camposAlterados) Then

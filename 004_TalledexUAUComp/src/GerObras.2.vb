@@ -33,21 +33,21 @@ Partial Public Class GerObras
             objeto.Query.AddResultColumn(Obras.ColumnNames.CodGrupo_obr)
             objeto.Query.AddResultColumn(Obras.ColumnNames.Desc_cger)
 
-            objeto.Joins.Add(Obras.Joins.Empresas)
-            objeto.Joins(Obras.Joins.Empresas).Empresa_obr.JoinColumn = Empresas.ColumnNames.Codigo_emp
+            objeto.Joins.Add(Obras.Relations.Empresas)
+            objeto.Joins(Obras.Relations.Empresas).Empresa_obr.JoinColumn = Empresas.ColumnNames.Codigo_emp
 
             ' The left join keeps projects without a group in the list, with empty group
             ' columns.
-            objeto.Joins.Add(Obras.Joins.GruposDeObra, Talledex.UAU.DAL.JoinParameter.enumJoinType.LeftJoin)
-            objeto.Joins(Obras.Joins.GruposDeObra).CodGrupo_obr.JoinColumn = GruposDeObra.ColumnNames.Codigo_cger
+            objeto.Joins.Add(Obras.Relations.GruposDeObra, Talledex.UAU.DAL.JoinParameter.enumJoinType.LeftJoin)
+            objeto.Joins(Obras.Relations.GruposDeObra).CodGrupo_obr.JoinColumn = GruposDeObra.ColumnNames.Codigo_cger
 
             'Filtro por usuário
             Dim objObrUsr As ObrUsr = New ObrUsr()
             ' The user grant is joined on both company and project code, so a grant for a
             ' project code in one company does not match the same code in another company.
-            objeto.Joins.Add(Obras.Joins.ObrUsr)
-            objeto.Joins(Obras.Joins.ObrUsr).Cod_obr.JoinColumn = Repositorio.ObrUsr.ColumnNames.Obr_uo
-            objeto.Joins(Obras.Joins.ObrUsr).Empresa_obr.JoinColumn = Repositorio.ObrUsr.ColumnNames.Emp_uo
+            objeto.Joins.Add(Obras.Relations.ObrUsr)
+            objeto.Joins(Obras.Relations.ObrUsr).Cod_obr.JoinColumn = Repositorio.ObrUsr.ColumnNames.Obr_uo
+            objeto.Joins(Obras.Relations.ObrUsr).Empresa_obr.JoinColumn = Repositorio.ObrUsr.ColumnNames.Emp_uo
 
             objObrUsr.Where.Usr_uo.Value = loginUsuario
             objeto.Query.AddWhereParemeter(objObrUsr.Where.Usr_uo)
@@ -97,16 +97,16 @@ Partial Public Class GerObras
 
             ' The left join keeps a project that has no ObraReserva row; its reservation
             ' columns then come back null.
-            objObras.Joins.Add(Obras.Joins.ObraReserva, Talledex.UAU.DAL.JoinParameter.enumJoinType.LeftJoin)
-            objObras.Joins(Obras.Joins.ObraReserva).Empresa_obr.JoinColumn = ObraReserva.ColumnNames.Empresa_obrv
-            objObras.Joins(Obras.Joins.ObraReserva).Cod_obr.JoinColumn = ObraReserva.ColumnNames.Obra_obrv
-            objObras.Joins(Obras.Joins.ObraReserva).AddResultColumn(ObraReserva.ColumnNames.NumReservaConsec_obrv)
-            objObras.Joins(Obras.Joins.ObraReserva).AddResultColumn(ObraReserva.ColumnNames.FilaDeReserva_obrv)
-            objObras.Joins(Obras.Joins.ObraReserva).AddResultColumn(ObraReserva.ColumnNames.PeriodoReserva_obrv)
-            objObras.Joins(Obras.Joins.ObraReserva).AddResultColumn(ObraReserva.ColumnNames.TempoNovaReserva_obrv)
-            objObras.Joins(Obras.Joins.ObraReserva).AddResultColumn(ObraReserva.ColumnNames.PorcMaxDescProposta_obrv)
-            objObras.Joins(Obras.Joins.ObraReserva).AddResultColumn(ObraReserva.ColumnNames.PorcEntrega_obrv)
-            objObras.Joins(Obras.Joins.ObraReserva).AddResultColumn(ObraReserva.ColumnNames.PorcOportunidade_obrv)
+            objObras.Joins.Add(Obras.Relations.ObraReserva, Talledex.UAU.DAL.JoinParameter.enumJoinType.LeftJoin)
+            objObras.Joins(Obras.Relations.ObraReserva).Empresa_obr.JoinColumn = ObraReserva.ColumnNames.Empresa_obrv
+            objObras.Joins(Obras.Relations.ObraReserva).Cod_obr.JoinColumn = ObraReserva.ColumnNames.Obra_obrv
+            objObras.Joins(Obras.Relations.ObraReserva).AddResultColumn(ObraReserva.ColumnNames.NumReservaConsec_obrv)
+            objObras.Joins(Obras.Relations.ObraReserva).AddResultColumn(ObraReserva.ColumnNames.FilaDeReserva_obrv)
+            objObras.Joins(Obras.Relations.ObraReserva).AddResultColumn(ObraReserva.ColumnNames.PeriodoReserva_obrv)
+            objObras.Joins(Obras.Relations.ObraReserva).AddResultColumn(ObraReserva.ColumnNames.TempoNovaReserva_obrv)
+            objObras.Joins(Obras.Relations.ObraReserva).AddResultColumn(ObraReserva.ColumnNames.PorcMaxDescProposta_obrv)
+            objObras.Joins(Obras.Relations.ObraReserva).AddResultColumn(ObraReserva.ColumnNames.PorcEntrega_obrv)
+            objObras.Joins(Obras.Relations.ObraReserva).AddResultColumn(ObraReserva.ColumnNames.PorcOportunidade_obrv)
 
             objObras.Where.Empresa_obr.Value = Empresa_obr
             objObras.Where.Cod_obr.Value = Cod_obr
@@ -229,6 +229,14 @@ Partial Public Class GerObras
             Throw
         End Try
     End Function
+
+    ''' <summary>
+    ''' The sale activity RetornarTributacaoObraRET looks up a RET for; 0, as the first member of
+    ''' the sale's Atividade enum.
+    ''' </summary>
+    Public Enum enumAtividadeRET
+        FundoDeInvestimento = 0
+    End Enum
 
     ''' <summary>
     ''' Returns -1 when atividade is not FundoDeInvestimento or the fiscal project has RET_ofisc
@@ -451,17 +459,17 @@ Partial Public Class GerObras
             objeto.Query.AddResultColumn(Obras.ColumnNames.CodGrupo_obr)
             objeto.Query.AddResultColumn(Obras.ColumnNames.Desc_cger)
 
-            objeto.Joins.Add(Obras.Joins.Empresas)
-            objeto.Joins(Obras.Joins.Empresas).Empresa_obr.JoinColumn = Empresas.ColumnNames.Codigo_emp
+            objeto.Joins.Add(Obras.Relations.Empresas)
+            objeto.Joins(Obras.Relations.Empresas).Empresa_obr.JoinColumn = Empresas.ColumnNames.Codigo_emp
 
-            objeto.Joins.Add(Obras.Joins.GruposDeObra, Talledex.UAU.DAL.JoinParameter.enumJoinType.LeftJoin)
-            objeto.Joins(Obras.Joins.GruposDeObra).CodGrupo_obr.JoinColumn = GruposDeObra.ColumnNames.Codigo_cger
+            objeto.Joins.Add(Obras.Relations.GruposDeObra, Talledex.UAU.DAL.JoinParameter.enumJoinType.LeftJoin)
+            objeto.Joins(Obras.Relations.GruposDeObra).CodGrupo_obr.JoinColumn = GruposDeObra.ColumnNames.Codigo_cger
 
             'Filtro por usuário
             Dim objObrUsr As ObrUsr = New ObrUsr()
-            objeto.Joins.Add(Obras.Joins.ObrUsr)
-            objeto.Joins(Obras.Joins.ObrUsr).Cod_obr.JoinColumn = Repositorio.ObrUsr.ColumnNames.Obr_uo
-            objeto.Joins(Obras.Joins.ObrUsr).Empresa_obr.JoinColumn = Repositorio.ObrUsr.ColumnNames.Emp_uo
+            objeto.Joins.Add(Obras.Relations.ObrUsr)
+            objeto.Joins(Obras.Relations.ObrUsr).Cod_obr.JoinColumn = Repositorio.ObrUsr.ColumnNames.Obr_uo
+            objeto.Joins(Obras.Relations.ObrUsr).Empresa_obr.JoinColumn = Repositorio.ObrUsr.ColumnNames.Emp_uo
 
             objObrUsr.Where.Usr_uo.Value = loginUsuario
             objeto.Query.AddWhereParemeter(objObrUsr.Where.Usr_uo)

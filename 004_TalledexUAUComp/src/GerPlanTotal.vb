@@ -211,27 +211,27 @@ Imports Talledex.UAU.Repositorio
                 ' A key that is null and also not positive or not filled is left out of the
                 ' filter, so the delete then covers every value of that column. Only the keys that
                 ' pass add a condition.
-                If Not InfoPlanTotal.IsColumnNull(PlanTotalInfo.ColumnNames.Empresa_plt) OrElse
+                If Not InfoPlanTotal.IsColumnNull(PlanTotal.ColumnNames.Empresa_plt) OrElse
                    InfoPlanTotal.Empresa_plt > 0 Then
                     .Where.Empresa_plt.Value = InfoPlanTotal.Empresa_plt
                 End If
-                If Not InfoPlanTotal.IsColumnNull(PlanTotalInfo.ColumnNames.Obra_plt) OrElse
+                If Not InfoPlanTotal.IsColumnNull(PlanTotal.ColumnNames.Obra_plt) OrElse
                    InfoPlanTotal.Obra_plt <> "" Then
                     .Where.Obra_plt.Value = InfoPlanTotal.Obra_plt
                 End If
-                If Not InfoPlanTotal.IsColumnNull(PlanTotalInfo.ColumnNames.Prod_plt) OrElse
+                If Not InfoPlanTotal.IsColumnNull(PlanTotal.ColumnNames.Prod_plt) OrElse
                    InfoPlanTotal.Prod_plt > 0 Then
                     .Where.Prod_plt.Value = InfoPlanTotal.Prod_plt
                 End If
-                If Not InfoPlanTotal.IsColumnNull(PlanTotalInfo.ColumnNames.Contrato_plt) OrElse
+                If Not InfoPlanTotal.IsColumnNull(PlanTotal.ColumnNames.Contrato_plt) OrElse
                    InfoPlanTotal.Contrato_plt > 0 Then
                     .Where.Contrato_plt.Value = InfoPlanTotal.Contrato_plt
                 End If
-                If Not InfoPlanTotal.IsColumnNull(PlanTotalInfo.ColumnNames.Item_plt) OrElse
+                If Not InfoPlanTotal.IsColumnNull(PlanTotal.ColumnNames.Item_plt) OrElse
                    InfoPlanTotal.Item_plt <> "" Then
                     .Where.Item_plt.Value = InfoPlanTotal.Item_plt
                 End If
-                If Not InfoPlanTotal.IsColumnNull(PlanTotalInfo.ColumnNames.Serv_plt) OrElse
+                If Not InfoPlanTotal.IsColumnNull(PlanTotal.ColumnNames.Serv_plt) OrElse
                    InfoPlanTotal.Serv_plt <> "" Then
                     .Where.Serv_plt.Value = InfoPlanTotal.Serv_plt
                 End If

@@ -123,6 +123,66 @@ Public Class GerPlanejamento
     End Function
 
     ''' <summary>
+    ''' The first month after mes (given as MM/dd/yyyy) in which the service is planned and whose
+    ''' month closing (Volta) has not been made, or an empty string when there is none.
+    ''' </summary>
+    Public Function ConsultarMesAbertoPlanejado(ByVal empresa As Integer, ByVal obra As String, ByVal produto As Integer, ByVal contrato As Integer,
+                                                ByVal item As String, ByVal servico As String, ByVal mes As String) As String
+        Dim oPlanServ As New Repositorio.PlanServ
+        Dim parametros As New System.Collections.Specialized.ListDictionary
+        Dim strSQL As New System.Text.StringBuilder
+        Try
+            With parametros
+                .Add(Repositorio.PlanServ.Parameters.Empresa_pls, empresa)
+                .Add(Repositorio.PlanServ.Parameters.Obra_pls, obra)
+                .Add(Repositorio.PlanServ.Parameters.Prod_pls, produto)
+                .Add(Repositorio.PlanServ.Parameters.Contrato_pls, contrato)
+                .Add(Repositorio.PlanServ.Parameters.Item_pls, item)
+                .Add(Repositorio.PlanServ.Parameters.Serv_pls, servico)
+                .Add(Repositorio.PlanServ.Parameters.Mes_pls, Date.ParseExact(mes, "MM/dd/yyyy", Globalization.CultureInfo.InvariantCulture))
+            End With
+            With strSQL
+                .Append("SELECT TOP 1 Mes_pls FROM PlanServ ")
+                .AppendFormat("WHERE Empresa_pls = {0} AND Obra_pls = {1} ", Repositorio.PlanServ.Parameters.Empresa_pls.Name, Repositorio.PlanServ.Parameters.Obra_pls.Name)
+                .AppendFormat("AND Prod_pls = {0} AND Contrato_pls = {1} ", Repositorio.PlanServ.Parameters.Prod_pls.Name, Repositorio.PlanServ.Parameters.Contrato_pls.Name)
+                .AppendFormat("AND Item_pls = {0} AND Serv_pls = {1} ", Repositorio.PlanServ.Parameters.Item_pls.Name, Repositorio.PlanServ.Parameters.Serv_pls.Name)
+                .AppendFormat("AND Mes_pls > {0} ", Repositorio.PlanServ.Parameters.Mes_pls.Name)
+                .Append("AND NOT EXISTS(SELECT NULL FROM Volta WHERE Empresa_vo = Empresa_pls AND Obra_vo = Obra_pls AND Mes_vo = Mes_pls) ")
+                .Append("ORDER BY Mes_pls")
+            End With
+            oPlanServ.LoadFromSql(strSQL.ToString, parametros)
+            If oPlanServ.RowCount = 0 Then Return ""
+            Return CStr(oPlanServ.Mes_pls)
+        Catch ex As Exception
+            Throw
+        End Try
+    End Function
+
+    ''' <summary>
+    ''' The quantity of the service distributed over the months (the sum of its PlanServ rows), 0
+    ''' when it has none.
+    ''' </summary>
+    Public Function ConsultarQtdeDistribuidaDoServicoPlanejamento(ByVal empresa As Integer, ByVal obra As String, ByVal item As String, ByVal servico As String,
+                                                                  ByVal produto As Integer, ByVal contrato As Integer) As Double
+        Dim oPlanServ As New Repositorio.PlanServ
+        Try
+            With oPlanServ
+                .Query.AddResultColumn("ISNULL(SUM(Qdade_pls),0)", "Qdade_pls")
+                .Where.Empresa_pls.Value = empresa
+                .Where.Obra_pls.Value = obra
+                .Where.Item_pls.Value = item
+                .Where.Serv_pls.Value = servico
+                .Where.Prod_pls.Value = produto
+                .Where.Contrato_pls.Value = contrato
+                .Query.Load("AND")
+            End With
+            Return CDbl(oPlanServ.GetColumn("Qdade_pls"))
+        Catch ex As Exception
+            Throw
+        End Try
+    End Function
+
+    ''' <summary>
     ''' The description of the input of the work, or an empty string when the work has no such input.
     ''' </summary>
     Public Function BuscarDescrInsumosDaObra(ByVal empresa As Integer, ByVal obra As String, ByVal insumo As String) As String
@@ -135,6 +195,62 @@ Public Class GerPlanejamento
             Throw
         End Try
     End Function
+
+    ''' <summary>
+    ''' The description of the product of the work (PlanProd), or an empty string when the work has
+    ''' no such product.
+    ''' </summary>
+    Public Function BuscarDescrProdutoObra(ByVal empresa As Integer, ByVal obra As String, ByVal produto As Integer, ByVal contrato As Integer) As String
+        Dim oPlanProd As New Repositorio.PlanProd
+        Try
+            oPlanProd.LoadByPrimaryKey(CShort(empresa), obra, produto)
+            If oPlanProd.RowCount = 0 Then Return ""
+            Return oPlanProd.Descricao_ppl & ""
+        Catch ex As Exception
+            Throw
+        End Try
+    End Function
+
+    ''' <summary>
+    ''' The name of the person (client) of the product of the work, or an empty string when the
+    ''' product has none.
+    ''' </summary>
+    Public Function BuscarClienteProdutoObra(ByVal empresa As Integer, ByVal obra As String, ByVal produto As Integer, ByVal contrato As Integer) As String
+        Dim oPlanProd As New Repositorio.PlanProd
+        Dim oPessoas As New Repositorio.Pessoas
+        Try
+            oPlanProd.LoadByPrimaryKey(CShort(empresa), obra, produto)
+            If oPlanProd.RowCount = 0 OrElse oPlanProd.IsColumnNull("CodPes_ppl") Then Return ""
+            oPessoas.LoadByPrimaryKey(oPlanProd.CodPes_ppl)
+            If oPessoas.RowCount = 0 Then Return ""
+            Return oPessoas.Nome_pes & ""
+        Catch ex As Exception
+            Throw
+        End Try
+    End Function
+
+    ''' <summary>
+    ''' The SI change history rows (HistoricoAlteracaoSI) of the planning approval request item.
+    ''' </summary>
+    Public Function ConsultaHistoricoSiPorItemSolicitacao(ByVal numItemSolicitacao As Integer) As Repositorio.HistoricoAlteracaoSI
+        Dim oHistorico As New Repositorio.HistoricoAlteracaoSI
+        Try
+            oHistorico.Where.NumIsap_hsi.Value = numItemSolicitacao
+            oHistorico.Query.Load("AND")
+            Return oHistorico
+        Catch ex As Exception
+            Throw
+        End Try
+    End Function
+
+    Public Sub ExcluirHistoricoSi(ByVal info As Repositorio.HistoricoAlteracaoSIInfo)
+        Dim oHistorico As New Repositorio.HistoricoAlteracaoSI
+        Try
+            oHistorico.Delete(info)
+        Catch ex As Exception
+            Throw
+        End Try
+    End Sub
 
     ''' <summary>
     ''' The order that puts the month nearest the compared one first.

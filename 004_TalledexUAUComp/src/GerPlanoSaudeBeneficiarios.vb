@@ -100,8 +100,8 @@ Public Class GerPlanoSaudeBeneficiarios
                     End If
 
 
-                    If (Convert.ToDateTime(.GetColumn(.ColumnNames().DataInicio_psb)) <> infoPlanoSaudeBeneficiario.DataInicio_psb) Then
-                        msgAnexoPlan = msgAnexoPlan + "Data início anterior: " + CStr(Convert.ToDateTime(.GetColumn(.ColumnNames().DataInicio_psb))) + vbNewLine
+                    If (Convert.ToDateTime(.GetColumn(.ColumnNamesCOM().DataInicio_psb)) <> infoPlanoSaudeBeneficiario.DataInicio_psb) Then
+                        msgAnexoPlan = msgAnexoPlan + "Data início anterior: " + CStr(Convert.ToDateTime(.GetColumn(.ColumnNamesCOM().DataInicio_psb))) + vbNewLine
                         msgAnexoPlan = msgAnexoPlan + "Data início novo: " + CStr(infoPlanoSaudeBeneficiario.DataInicio_psb) + vbNewLine
                     End If
 
@@ -109,8 +109,8 @@ Public Class GerPlanoSaudeBeneficiarios
                     DtIniciolAnt = "VAZIO"
                     DtIniciolNovo = "VAZIO"
 
-                    If (.GetColumn(.ColumnNames().DataTermino_psb) IsNot DBNull.Value) Then
-                        DtIniciolAnt = Convert.ToDateTime(.GetColumn(.ColumnNames().DataTermino_psb))
+                    If (.GetColumn(.ColumnNamesCOM().DataTermino_psb) IsNot DBNull.Value) Then
+                        DtIniciolAnt = Convert.ToDateTime(.GetColumn(.ColumnNamesCOM().DataTermino_psb))
                     End If
 
                     If (infoPlanoSaudeBeneficiario.IsColumnNull(infoPlanoSaudeBeneficiario.ColumnNames().DataTermino_psb) = False) Then
@@ -123,8 +123,8 @@ Public Class GerPlanoSaudeBeneficiarios
                         msgAnexoPlan = msgAnexoPlan + "Data término novo: " + DtIniciolNovo + vbNewLine
                     End If
 
-                    If (Convert.ToDouble(.GetColumn(.ColumnNames().Perc_psb)) <> infoPlanoSaudeBeneficiario.Perc_psb) Then
-                        msgAnexoPlan = msgAnexoPlan + "Percentual anterior: " + CStr(Convert.ToDouble(.GetColumn(.ColumnNames().Perc_psb))) + vbNewLine
+                    If (Convert.ToDouble(.GetColumn(.ColumnNamesCOM().Perc_psb)) <> infoPlanoSaudeBeneficiario.Perc_psb) Then
+                        msgAnexoPlan = msgAnexoPlan + "Percentual anterior: " + CStr(Convert.ToDouble(.GetColumn(.ColumnNamesCOM().Perc_psb))) + vbNewLine
                         msgAnexoPlan = msgAnexoPlan + "Percentual novo: " + CStr(infoPlanoSaudeBeneficiario.Perc_psb) + vbNewLine
                     End If
 
@@ -580,7 +580,7 @@ Public Class GerPlanoSaudeBeneficiarios
                 .Query.Load()
 
                 If (.RowCount > 0) Then
-                    If (TypeOf .GetColumn(.ColumnNames().DtAdimissao_CapRH) Is DBNull) Then
+                    If (TypeOf .GetColumn(.ColumnNamesCOM().DtAdimissao_CapRH) Is DBNull) Then
 
                         oResultadoExec.Sucesso = False
                         oResultadoExec.AddMensagem("Funcionário não possui data de admissão!")
@@ -588,7 +588,7 @@ Public Class GerPlanoSaudeBeneficiarios
                     Else
 
                         Dim DataAdmissao As Date
-                        DataAdmissao = RetornaInicioFimMes(TipoDataRetorno.InicioMes, CDate(.GetColumn(.ColumnNames().DtAdimissao_CapRH)))
+                        DataAdmissao = RetornaInicioFimMes(TipoDataRetorno.InicioMes, CDate(.GetColumn(.ColumnNamesCOM().DtAdimissao_CapRH)))
 
                         If (DataAdmissao > infoPlanoSaudeBeneficiario.DataInicio_psb) Then
 

@@ -1470,12 +1470,12 @@ Public Class GerProcessoESocial
             resultado.Sucesso = True
 
             With infoProcesso
-                If infoProcesso.IsColumnNull(ProcessoESocialInfo.ColumnNames.TipoProc_proce) Then
+                If infoProcesso.IsColumnNull(ProcessoESocial.ColumnNames.TipoProc_proce) Then
                     sMsg.AppendLine("Tipo de processo é campo obrigatório")
                     resultado.Sucesso = False
                 End If
 
-                If .IsColumnNull(ProcessoESocialInfo.ColumnNames.NumProc_proce) Then
+                If .IsColumnNull(ProcessoESocial.ColumnNames.NumProc_proce) Then
                     sMsg.AppendLine("Número do processo é campo obrigatório")
                     resultado.Sucesso = False
                 End If

@@ -40,7 +40,7 @@ Partial Public Class GerProventoDesconto
 
             ' evtPendente only supplies the environment filter, which is applied to the joined
             ' view rather than to the history table.
-            evtPendente.Where.TipoAmbiente_evtp.Value = Enumeradores.tpAmb.Homologacao
+            evtPendente.Where.TipoAmbiente_evtp.Value = Geral.Enumerador.enumTipoAmbiente.Homologacao
             hist.Query.AddWhereParemeter("VW_EventosESocial", evtPendente.Where.TipoAmbiente_evtp)
 
             hist.Query.Load()

@@ -475,4 +475,48 @@ Partial Public Class GerProventoDesconto
         CONTRIB_SOCIAIS = 2
     End Enum
 
+    ''' <summary>
+    ''' TipoHistorico_PDFunc of an employee item's history: 1 for the general settings
+    ''' (allocation) history, as the payroll queries read it.
+    ''' </summary>
+    Public Enum TipoHistorico As Byte
+        ConfiguracoesGerais = 1
+    End Enum
+
+    ''' <summary>
+    ''' TipoHistorico_PDFunc, as TipoHistorico: 1 for the general settings history.
+    ''' </summary>
+    Public Enum EnumTipoHistoricoProvDescFunc As Byte
+        Config_Gerais = 1
+    End Enum
+
+    ''' <summary>
+    ''' Acao_PDFunc of a general settings history: 1 when it is inserted (a change passes 2), as
+    ''' the company version does.
+    ''' </summary>
+    Public Enum EnumAcaoEventoHistoricoProvDescFunc As Byte
+        Config_Gerais = 1
+    End Enum
+
+    ''' <summary>
+    ''' What SeNovoHistProvDescFuncDeAlocacaoDiferenteDoAnterior returns: 1 the last history already
+    ''' holds these values, 2 they equal the previous history, 3 they differ from it.
+    ''' </summary>
+    Public Enum ResultadoValidaHistProvDescFunc
+        JaExisteHistoricoIgualAoQueSeraGravado = 1
+        SemAlteracoes = 2
+        AlocacaoVermelhaNaoEstaIgual = 3
+    End Enum
+
+    ''' <summary>
+    ''' Names of the tables the item queries join, as Joins.Add takes them.
+    ''' </summary>
+    Public Class EnTabelaVideao
+        Public Const Pessoas As String = "Pessoas"
+        Public Const TabelasESocial As String = "TabelasESocial"
+        Public Const ProcessoESocial As String = "ProcessoESocial"
+        Public Const Cap As String = "Cap"
+        Public Const TipoVenc As String = "TipoVenc"
+    End Class
+
 End Class

@@ -249,7 +249,7 @@ Partial Public Class GerProventoDesconto
         ' A Short compared with Nothing is compared with 0, so rubric code 0 returns False
         ' without querying.
         If codigoRubrica = Nothing Then Return Nothing
-        Dim colProvDescFunc As ProvDescFunc
+        Dim colProvDescFunc As BusinessEntity
 
         ' Precedence: an employee number wins, and it is still narrowed by company when one is
         ' given. Only then is a company used, and only with neither do the general entries

@@ -282,7 +282,7 @@ Partial Public Class GerProventoDesconto
         Dim rsTemp As Recordset
         rsTemp = RsProv
 
-        strWhere = MontaStringWhereViewProvDesc(blnAtivo, blnRescisao, blnFerias, strTipoProvDesc, blnProvDescFixo)
+        strWhere = MontaStringWhereViewProvDesc(blnAtivo, blnRescisao, blnFerias, strTipoProvDesc, blnProvDescFixo, True)
 
         If strNumCap = "0" Then
             strNumCap = ""

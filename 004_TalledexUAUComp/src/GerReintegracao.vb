@@ -755,7 +755,7 @@ Public Class GerReintegracao
                     Return resposta
                 End If
 
-                If .IsColumnNull(ReintegracaoInfo.ColumnNames.CAPEstorno_Reint) Then
+                If .IsColumnNull(Reintegracao.ColumnNames.CAPEstorno_Reint) Then
                     resposta.AddMensagem("O cap de estorno do líquido da rescisão na reintegração, deve ser preenchido, verifique.")
                     Return resposta
                 End If

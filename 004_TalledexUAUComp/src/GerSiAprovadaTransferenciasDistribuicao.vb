@@ -111,6 +111,8 @@ Partial Public Class GerSiAprovada
             EntreItensDaMedicao = 0
             EntreMedicoes = 1
             EntreItensDoContrato = 2
+            Nenhum = 3
+            EntreProcSIdoContrato = 4
         End Enum
 
         ''' <summary>

@@ -205,7 +205,7 @@ Public Class GerTabelaReferencia
             ' Selects rows of this table type whose code is absent from the incoming list. Those
             ' rows are obsolete.
             Dim sql = $"SELECT * FROM TabelasESocial WHERE TipoTabela_tes = {tabelaIn} AND Codigo_tes NOT IN ('{codigos}')"
-            listaTabelas = repTabela.ToList(sql)
+            listaTabelas = repTabela.ToList(Of TabelasESocialInfo)(sql)
             If listaTabelas.Count > 0 Then
                 For Each tabela In listaTabelas
                     ' A row still referenced elsewhere is marked inactive instead of deleted. A
@@ -265,7 +265,7 @@ Public Class GerTabelaReferencia
 
 
             End With
-            listaResult = repTabela.ToList(sql.ToString())
+            listaResult = repTabela.ToList(Of TabelasESocialInfo)(sql.ToString())
             If (listaResult.Count > 0) Then
                 Return False
             End If

@@ -13,4 +13,12 @@ Public Class HistoricoProvDescEmp
             Throw
         End Try
     End Sub
+
+    ''' <summary>
+    ''' TipoHistorico_PDEmp: 1 for the company item's general settings (allocation) history, which
+    ''' the payroll queries read; 0 holds the eSocial history.
+    ''' </summary>
+    Public Enum TipoHistoricoEnum As Byte
+        ProvDescEmpresa = 1
+    End Enum
 End Class

@@ -63,6 +63,13 @@ Public Class PlanoSaudeEmpresaInfo
         End Set
     End Property
 
+    ''' <summary>
+    ''' True while DataTermino_PlsEmp holds no value, so reading it would throw.
+    ''' </summary>
+    Public Function IsDataTermino_PlsEmpNull() As Boolean
+        Return Not _DataTermino_PlsEmp.HasValue
+    End Function
+
     Private _UsrAlt_PlsEmp As String
     Public Overridable Property UsrAlt_PlsEmp As String
         Get

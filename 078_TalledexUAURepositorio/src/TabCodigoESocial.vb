@@ -38,4 +38,12 @@ Public Class TabCodigoESocial
             Throw
         End Try
     End Sub
+
+    ''' <summary>
+    ''' Tipo_tces: the reference table a code belongs to, as EnumCodigoReferencia numbers them (13
+    ''' the types of accident location).
+    ''' </summary>
+    Public Enum TipoTabela
+        TipoLocalAcidente = 13
+    End Enum
 End Class

@@ -85,6 +85,15 @@ Public Class VoltaInfo
 		End Set
 	End Property
 	
+	''' <summary>
+	''' Mes_vo as MM/yyyy text.
+	''' </summary>
+	Public ReadOnly Property AnoMes() As String
+		Get
+			Return Mes_vo.ToString("MM/yyyy")
+		End Get
+	End Property
+	
 	Public Overridable Property Quem_vo() As String
 		Get
 			Return _Quem_vo

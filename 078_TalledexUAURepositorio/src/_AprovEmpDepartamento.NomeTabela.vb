@@ -7,4 +7,9 @@ Partial Public MustInherit Class _AprovEmpDepartamento
         Public Const TABLE_NAME As String = "AprovEmpDepartamento"
     End Class
 
+    ''' <summary>The tables AprovEmpDepartamento is joined with, by the name each join is added under.</summary>
+    Public Class Relations
+        Public Const AprovEmpresa As String = "AprovEmpresa"
+    End Class
+
 End Class

@@ -79,6 +79,188 @@ Inherits SqlClientEntity
         Public Const DataReferencia_cat As String = "DataReferencia_cat"
         Public Const Num_cat As String = "Num_cat"
     End Class
+
+    ''' <summary>
+    ''' The columns of CAT under the names the CAT queries give them, for AddResultColumn and
+    ''' AddOrderBy: each returns the column name.
+    ''' </summary>
+    Public Class CATColumns
+        Public ReadOnly Property AnexosCAT() As String
+            Get
+                Return ColumnNames.Anexos_cat
+            End Get
+        End Property
+        Public ReadOnly Property NumCapRHCAT() As String
+            Get
+                Return ColumnNames.NumCapRH_cat
+            End Get
+        End Property
+        Public ReadOnly Property NumCorpoCat() As String
+            Get
+                Return ColumnNames.Num_cat
+            End Get
+        End Property
+        Public ReadOnly Property DataAcidenteCat() As String
+            Get
+                Return ColumnNames.DataAcidente_Cat
+            End Get
+        End Property
+        Public ReadOnly Property DataReferenciaCAT() As String
+            Get
+                Return ColumnNames.DataReferencia_cat
+            End Get
+        End Property
+        Public ReadOnly Property HoraAcidenteCat() As String
+            Get
+                Return ColumnNames.HoraAcidente_cat
+            End Get
+        End Property
+        Public ReadOnly Property HoraTrabAntes_cat() As String
+            Get
+                Return ColumnNames.HoraTrabAntes_cat
+            End Get
+        End Property
+        Public ReadOnly Property TipoAcidenteCat() As String
+            Get
+                Return ColumnNames.TipoAcidente_cat
+            End Get
+        End Property
+        Public ReadOnly Property TipoCATCat() As String
+            Get
+                Return ColumnNames.Tipo_cat
+            End Get
+        End Property
+        Public ReadOnly Property NumCatOrigem_cat() As String
+            Get
+                Return ColumnNames.NumCatOrigem_cat
+            End Get
+        End Property
+        Public ReadOnly Property CodGerAcidCat() As String
+            Get
+                Return ColumnNames.CodGerAcid_cat
+            End Get
+        End Property
+        Public ReadOnly Property TipoGerAcidCat() As String
+            Get
+                Return ColumnNames.TipoGerAcid_cat
+            End Get
+        End Property
+        Public ReadOnly Property IndObitoCat() As String
+            Get
+                Return ColumnNames.IndObito_cat
+            End Get
+        End Property
+        Public ReadOnly Property IndComunicPoliciaCat() As String
+            Get
+                Return ColumnNames.IndComunicPolicia_cat
+            End Get
+        End Property
+        Public ReadOnly Property IndInternacaoCat() As String
+            Get
+                Return ColumnNames.IndInternacao_cat
+            End Get
+        End Property
+        Public ReadOnly Property IndAfastamentoCat() As String
+            Get
+                Return ColumnNames.IndAfastamento_cat
+            End Get
+        End Property
+        Public ReadOnly Property DataAtendAtestadoCat() As String
+            Get
+                Return ColumnNames.DataAtendAtestado_cat
+            End Get
+        End Property
+        Public ReadOnly Property HoraAtendAtestadoCat() As String
+            Get
+                Return ColumnNames.HoraAtendAtestado_cat
+            End Get
+        End Property
+        Public ReadOnly Property DurTratamentoCat() As String
+            Get
+                Return ColumnNames.DurTratamento_cat
+            End Get
+        End Property
+        Public ReadOnly Property CodLesaoCat() As String
+            Get
+                Return ColumnNames.CodLesao_cat
+            End Get
+        End Property
+        Public ReadOnly Property TipoLesaoCat() As String
+            Get
+                Return ColumnNames.TipoLesao_cat
+            End Get
+        End Property
+        Public ReadOnly Property TipoLocalAcidCat() As String
+            Get
+                Return ColumnNames.TipoLocalAcid_cat
+            End Get
+        End Property
+        Public ReadOnly Property DescLocalAcidCat() As String
+            Get
+                Return ColumnNames.DescLocalAcid_cat
+            End Get
+        End Property
+        Public ReadOnly Property NumLogrLocalAcidCat() As String
+            Get
+                Return ColumnNames.NumLogrLocalAcid_cat
+            End Get
+        End Property
+        Public ReadOnly Property NumeroEnderecoCat() As String
+            Get
+                Return ColumnNames.NumEnd_cat
+            End Get
+        End Property
+        Public ReadOnly Property NumBrrLocalAcid_cat() As String
+            Get
+                Return ColumnNames.NumBrrLocalAcid_cat
+            End Get
+        End Property
+        Public ReadOnly Property UFMedicoCat() As String
+            Get
+                Return ColumnNames.UFMedico_cat
+            End Get
+        End Property
+        Public ReadOnly Property CRMMedicoCat() As String
+            Get
+                Return ColumnNames.CRMMedico_cat
+            End Get
+        End Property
+        Public ReadOnly Property CodCIDCat() As String
+            Get
+                Return ColumnNames.CodCID_cat
+            End Get
+        End Property
+        Public ReadOnly Property DiagProvavelCat() As String
+            Get
+                Return ColumnNames.DiagProvavel_cat
+            End Get
+        End Property
+        Public ReadOnly Property ObservacaoCat() As String
+            Get
+                Return ColumnNames.Observacao_cat
+            End Get
+        End Property
+        Public ReadOnly Property DataAltCAT() As String
+            Get
+                Return ColumnNames.DataAlt_cat
+            End Get
+        End Property
+        Public ReadOnly Property UsuarioAltCAT() As String
+            Get
+                Return ColumnNames.UsrAlt_cat
+            End Get
+        End Property
+        Public ReadOnly Property CodAgenteCausador_Cat() As String
+            Get
+                Return ColumnNames.CodAgenteCausador_Cat
+            End Get
+        End Property
+        Public ReadOnly Property CodParteAtingida_Cat() As String
+            Get
+                Return ColumnNames.CodParteAtingida_Cat
+            End Get
+        End Property
+    End Class
 #End Region
 
 #Region "Properies"

@@ -21,6 +21,104 @@ Partial Public MustInherit Class _CAT
 
         End Sub
 
+        ''' <summary>
+        ''' The columns of the joined table, qualified with this join's alias, for AddResultColumn.
+        ''' </summary>
+        Public ReadOnly Property Columns() As JoinColumns
+            Get
+                Return New JoinColumns(Me._joinparameter.JoinedAlias)
+            End Get
+        End Property
+
+        ''' <summary>
+        ''' The columns the CAT queries read from the tables joined to CAT (CapacitacaoRH, Pessoas,
+        ''' Logradouro, Bairro, Cidades, CadastroMedico, TabCodigoESocial), each as
+        ''' [alias].[column] of the join it is read through.
+        ''' </summary>
+        <System.Runtime.InteropServices.ComVisible(False)>
+        Public Class JoinColumns
+            Private _alias As String
+
+            Public Sub New(ByVal joinedAlias As String)
+                Me._alias = joinedAlias
+            End Sub
+
+            Private Function Coluna(ByVal nome As String) As String
+                Return "[" & Me._alias & "].[" & nome & "]"
+            End Function
+
+            Public ReadOnly Property EmpresaCapRH() As String
+                Get
+                    Return Coluna("Empresa_CapRH")
+                End Get
+            End Property
+            Public ReadOnly Property ObraCapRH() As String
+                Get
+                    Return Coluna("Obra_CapRH")
+                End Get
+            End Property
+            Public ReadOnly Property CodPesCapRH() As String
+                Get
+                    Return Coluna("CodPes_CapRH")
+                End Get
+            End Property
+            Public ReadOnly Property NomePes() As String
+                Get
+                    Return Coluna("nome_pes")
+                End Get
+            End Property
+            Public ReadOnly Property DescLogr() As String
+                Get
+                    Return Coluna("Desc_Logr")
+                End Get
+            End Property
+            Public ReadOnly Property CEPLogr() As String
+                Get
+                    Return Coluna("CEP_Logr")
+                End Get
+            End Property
+            Public ReadOnly Property DescBrr() As String
+                Get
+                    Return Coluna("Desc_brr")
+                End Get
+            End Property
+            Public ReadOnly Property NumCidBrr() As String
+                Get
+                    Return Coluna("NumCid_brr")
+                End Get
+            End Property
+            Public ReadOnly Property DescUFCid() As String
+                Get
+                    Return Coluna("DescUF_cid")
+                End Get
+            End Property
+            Public ReadOnly Property DescCid() As String
+                Get
+                    Return Coluna("Desc_cid")
+                End Get
+            End Property
+            Public ReadOnly Property NomeCMed() As String
+                Get
+                    Return Coluna("Nome_cMed")
+                End Get
+            End Property
+            Public ReadOnly Property CodESocial_tces() As String
+                Get
+                    Return Coluna("CodESocial_tces")
+                End Get
+            End Property
+            Public ReadOnly Property Tipo_tces() As String
+                Get
+                    Return Coluna("Tipo_tces")
+                End Get
+            End Property
+            Public ReadOnly Property DescTabelaESocial_tces() As String
+                Get
+                    Return Coluna("Descricao_tces")
+                End Get
+            End Property
+        End Class
+
 #Region "TearOff's"
         <System.Runtime.InteropServices.ComVisible(False)>
         Partial Public Class TearOffJoinParameter

@@ -94,6 +94,19 @@ Partial Public MustInherit Class _CAT
 		Return Me._columnNamesCOM
 	End Function
 
+	''' <summary>
+	''' The columns under the names the CAT queries use (Columns.DataReferenciaCAT gives
+	''' DataReferencia_cat).
+	''' </summary>
+	Public ReadOnly Property Columns() As CATColumns
+		Get
+			If Me._columns Is Nothing Then
+				Me._columns = New CATColumns()
+			End If
+			Return Me._columns
+		End Get
+	End Property
+
 #End Region 'Colunas
 
 #Region "Properties"
@@ -599,6 +612,8 @@ Partial Public MustInherit Class _CAT
 	''' Stays Nothing until ColumnNamesCOM is first called.
 	''' </summary>
 	Private _columnNamesCOM As CATColumnNames
+
+	Private _columns As CATColumns
 
 #End Region
 

@@ -781,6 +781,19 @@ Public MustInherit Class _CapRhAlocacaoConfig
         Public Const DataCad_CapRhAlocC As String = "DataCad_CapRhAlocC"
         Public Const UsrCad_CapRhAlocC As String = "UsrCad_CapRhAlocC"
     End Class
+
+    ''' <summary>
+    ''' The flags AlocacaoDiasTrabDesc_CapRhAlocC sums, as the payroll's unworked-day count reads
+    ''' them: 4 absences, 8 vacation, 16 company-paid leave, 64 medical certificates, 128 leave
+    ''' paid by the social security.
+    ''' </summary>
+    Public Enum AlocDiasTrabDesc As Short
+        Abonados = 4
+        Ferias = 8
+        Salarial = 16
+        Atestado = 64
+        AcidenteDoencaLei = 128
+    End Enum
     ''' <summary>
     ''' This has one field slot per column. Every typed property passes its slot to GetField
     ''' together with the column name.

@@ -1262,6 +1262,12 @@ Partial Public MustInherit Class _JustificativaAprovacao
 
     End Class
 
+    ''' <summary>The tables JustificativaAprovacao is joined with, by the name each join is added under.</summary>
+    <System.Runtime.InteropServices.ComVisible(False)> _
+    Public Class Relations
+        Public Const JustificativasPadrao As String = "JustificativasPadrao"
+    End Class
+
 #Region "Column Names Class"
 ''' <summary>
 ''' COM-visible copy of the column names. The strings must stay identical to the constants in

@@ -16,6 +16,15 @@ Partial Public MustInherit Class _Obras
         Public Const Empresas As String = "Empresas"
     End Class
 
+    ''' <summary>The tables Obras is joined with, by the name each join is added under.</summary>
+    <System.Runtime.InteropServices.ComVisible(False)>
+    Public NotInheritable Class Relations
+        Public Const Empresas As String = "Empresas"
+        Public Const GruposDeObra As String = "GruposDeObra"
+        Public Const ObrUsr As String = "ObrUsr"
+        Public Const ObraReserva As String = "ObraReserva"
+    End Class
+
     ''' <summary>Columns of ObrUsr, Empresas and GruposDeObra, read from queries of Obras joined with them.</summary>
     Partial Public Class ColumnNames
         Public Const Usr_uo As String = "Usr_uo"

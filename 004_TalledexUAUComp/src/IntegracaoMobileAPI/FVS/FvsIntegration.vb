@@ -636,10 +636,10 @@ Namespace IntegracaoMobileAPI.FVS
         ''' </summary>
         Public Function CriaFVS(ByVal Usuario As String, Chave As String, CodObra As String, Acomp As AcompExecContrato, Optional responsavel As String = "") As Integer
             Dim rsRegCont As New RegistroControleServicoInfo()
-            Dim rsUsuario As New Usuarios()
+            Dim rsUsuario As New Repositorio.Usuarios()
 
             rsUsuario.LoadByPrimaryKey(Usuario)
-            Dim rsPessoas As New Pessoas()
+            Dim rsPessoas As New Repositorio.Pessoas()
             If String.IsNullOrEmpty(responsavel) Then
                 rsPessoas.LoadByPrimaryKey(rsUsuario.CodPes_usr)
             Else

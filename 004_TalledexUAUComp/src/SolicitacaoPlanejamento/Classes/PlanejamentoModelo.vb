@@ -28,6 +28,18 @@ Namespace SolicitacaoPlanejamento.Classes
         Public Property TotalSolicitadoPLArredond As Double
 
         ''' <summary>
+        ''' ItemPl up to its first dot, the root item: "12.3" gives "12".
+        ''' </summary>
+        Public ReadOnly Property CodItemRaizPL As String
+            Get
+                If InStr(ItemPl, ".") > 0 Then
+                    Return Mid(ItemPl, 1, InStr(ItemPl, ".") - 1)
+                End If
+                Return ItemPl
+            End Get
+        End Property
+
+        ''' <summary>
         ''' Compares all seventeen properties, quantities and prices included. Two items with the
         ''' same key but different amounts are therefore unequal. Doubles are compared exactly: 0.1
         ''' + 0.2 is not equal to 0.3.
