@@ -58,7 +58,7 @@ Partial Public Class GerComissao
             rsPessoa.Where.Cod_pes.Value = codPessoa
             rsComissao.Query.AddWhereParemeter(rsPessoa.Where.Cod_pes)
 
-            rsComissao.Load()
+            rsComissao.Query.Load()
 
             Return rsComissao
         Catch ex As Exception
@@ -325,7 +325,7 @@ Partial Public Class GerComissao
         ' codHierarquia gets whichever row comes first. When nothing matches, codHierarquia keeps
         ' the value the caller passed in.
         If Not rsHierarquia.DefaultView.EOF Then
-            codHierarquia = rsHierarquia.CodHrq_hqi.Value
+            codHierarquia = rsHierarquia.CodHrq_hqi
             VerificaVendedorEstrutura = True
         Else
             VerificaVendedorEstrutura = False

@@ -186,6 +186,14 @@ Public Class GerNumControl
     End Function
 
     ''' <summary>
+    ''' Keys of NumControl that the callers pass to GeraNumControl.
+    ''' </summary>
+    Public Class CategoriaNumControle
+        Public Const ATENDIMENTO As String = "ATENDIMENTO"
+        Public Const ATENDIMENTOPARCPROC As String = "ATENDIMENTOPARCPROC"
+    End Class
+
+    ''' <summary>
     ''' Returns the next number for the key. A missing key is created at 1, without the LancFiscal
     ''' seeding that ReservaFaixaNumControl does.
     ''' </summary>

@@ -249,7 +249,7 @@ Partial Public Class GerPersonalizacoes
                     ' The status change is attributed to the reservation's login when there is
                     ' one, otherwise to the caller's user. The event below always records the
                     ' caller's user.
-                    AlterarStatusUnidade(IIf(EraUnidadeDacao(Rst.Fields("Empresa_unid").Value, Rst.Fields("Prod_unid").Value, Rst.Fields("NumPer_unid").Value), EnumStatusUnidade.Dacao, EnumStatusUnidade.Disponivel), Rst.Fields("Empresa_unid").Value, Rst.Fields("Prod_unid").Value, Rst.Fields("NumPer_unid").Value, IIf(Not IsDBNull(Rst.Fields("Login_rsv").Value), Rst.Fields("Login_rsv").Value, usuario))
+                    AlterarStatusUnidade(IIf(EraUnidadeDacao(Rst.Fields("Empresa_unid").Value, Rst.Fields("Prod_unid").Value, Rst.Fields("NumPer_unid").Value), EnumStatusUnidade.Dacao, EnumStatusUnidade.Disponivel), Rst.Fields("Empresa_unid").Value, Rst.Fields("Prod_unid").Value, Rst.Fields("NumPer_unid").Value, IIf(Not IsDBNull(Rst.Fields("Login_rsv").Value), Rst.Fields("Login_rsv").Value, usuario), True)
 
                     With objEventosInfo
                         ' Repeats the EraUnidadeDacao check so the logged label ("10 - Dação" or
@@ -289,7 +289,7 @@ Partial Public Class GerPersonalizacoes
                 While Not Rst.EOF
                     statusAtual = Rst.Fields("Vendido_unid").Value
 
-                    AlterarStatusUnidade(EnumStatusUnidade.Reservado, Rst.Fields("Empresa_unid").Value, Rst.Fields("Prod_unid").Value, Rst.Fields("NumPer_unid").Value, IIf(Not IsDBNull(Rst.Fields("Login_rsv").Value), Rst.Fields("Login_rsv").Value, usuario))
+                    AlterarStatusUnidade(EnumStatusUnidade.Reservado, Rst.Fields("Empresa_unid").Value, Rst.Fields("Prod_unid").Value, Rst.Fields("NumPer_unid").Value, IIf(Not IsDBNull(Rst.Fields("Login_rsv").Value), Rst.Fields("Login_rsv").Value, usuario), True)
 
                     objEventosInfo.Descricao_ev = String.Concat(String.Format("Alteração de status da unidade. Empresa: {0}; ", Rst.Fields("Empresa_unid").Value), String.Format("Produto: {0}; ", Rst.Fields("Prod_unid").Value), String.Format("Status anterior da unidade: {0}; Status atual da unidade: 2 - Reservado.", statusAtual))
                     objEventosInfo.Data_ev = Now.Date()

@@ -8,6 +8,7 @@ Partial Public Class GerPersonalizacoes
         MedicaoContratoVenda = 3
         Revenda = 4
         Todos = 5
+        CoOwner = 6
     End Enum
 
     Public Enum EnumStatusUnidade

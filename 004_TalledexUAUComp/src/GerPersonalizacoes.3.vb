@@ -142,7 +142,7 @@ Partial Public Class GerPersonalizacoes
 
     ''' <summary>
     ''' The current status is read before updating, so the history is written only when the status
-    ''' really changes and the Devolvido rules can apply.
+    ''' really changes and the Dacao rules can apply.
     ''' </summary>
     Public Sub AlterarStatusUnidade(EnumNovoStatus As EnumStatusUnidade, Empresa_unid As Int16, Prod_unid As Int32, NumPer_unid As Integer, UsrLogin As String, GravarHistoricoUnidade As Boolean, Optional MotivoStatus As GerVenda.EnumMensagemStatusUnidade = -1)
         Try
@@ -175,10 +175,10 @@ Partial Public Class GerPersonalizacoes
                 Sql.Append(", ValPreco_unid = 0 ")
                 Sql.Append(", Codigo_Unid = NULL ")
             End If
-            ' A unit coming back from Devolvido loses its price, percentage and code whatever the
+            ' A unit coming back from Dacao loses its price, percentage and code whatever the
             ' new status is. If it goes back to EmVenda or Vendido, it is also flagged as sold by
             ' dação. Any other move into Dacao clears that flag instead.
-            If AntigoStatus = EnumStatusUnidade.Devolvido Then
+            If AntigoStatus = EnumStatusUnidade.Dacao Then
                 Sql.Append(", ValPreco_unid = 0 ")
                 Sql.Append(", PorcentPr_Unid = 0 ")
                 Sql.Append(", Codigo_Unid = NULL ")

@@ -91,7 +91,7 @@ Partial Public Class GerPropostaVenda
                     Do While Not objPropostasClientes.DefaultView.EOF
                         iRegproposta = New PropostaClientesInfo
                         iRegproposta = objPropostasClientes.GetInfoData
-                        iRegFilaCorretor = GerLocatAtendimentoFila.ConsultarLocalAtendimentoFilaCorretorPorCorretorDataProspect(GerLocalAtendimentoFila.EnumOrderFilaCorretor.ERdDataCad, GerLocalAtendimentoFila.EnumConsultaStatusStand.ETodos, GerLocalAtendimentoFila.EnumConsultaStatusStandFilaCorretor.EStandAtivo, Date.Now.ToString("dd/MM/yyyy"), oPropVendaInfo.CodPesVendedor_pven, iRegproposta.NumPptCliente_pcli)
+                        iRegFilaCorretor = GerLocatAtendimentoFila.ConsultarLocalAtendimentoFilaCorretorPorCorretorDataProspect(GerLocalAtendimentoFila.EnumOrderFilaCorretor.ChaveStand, GerLocalAtendimentoFila.EnumConsultaStatusStand.Todos, GerLocalAtendimentoFila.EnumConsultaStatusStandFilaCorretor.Ocupado, Date.Now.ToString("dd/MM/yyyy"), oPropVendaInfo.CodPesVendedor_pven, iRegproposta.NumPptCliente_pcli)
                         If iRegFilaCorretor.DefaultView.EOF = False Then
                             Try
                                 ' A failure to release the broker from the queue is swallowed, so
@@ -477,13 +477,13 @@ Partial Public Class GerPropostaVenda
 
                 ' When the recorded commissions exceed the expected value, the excess comes off
                 ' the last commission row. For example, with an expected 10000, rows 6000 and
-                ' 5000, and a last TipoComissao 1 row of 5000, that row becomes 5000 - (11000 -
-                ' 10000) = 4000. If the proposal has no row with TipoComissao_pcs = 1, Last throws
+                ' 5000, and a last TipoLanc_pcs 1 row of 5000, that row becomes 5000 - (11000 -
+                ' 10000) = 4000. If the proposal has no row with TipoLanc_pcs = 1, Last throws
                 ' and the whole run rolls back.
                 If propostaComissaoValComissao > propostaItensValTotalCalculo Then
                     'Buscar comprador, obterValor
                     'Somar ValComissao_pcs de todos menos do comprador
-                    propostaValorTotal = lstPropostaComissao.FindAll(Function(comt) comt.NumProp_pcs = propostaVenda.NumProp_pven AndAlso comt.TipoComissao_pcs = 1).Last.ValComissao_pcs
+                    propostaValorTotal = lstPropostaComissao.FindAll(Function(comt) comt.NumProp_pcs = propostaVenda.NumProp_pven AndAlso comt.TipoLanc_pcs = 1).Last.ValComissao_pcs
                     'Subtrair  diferença entre propostaItens.ValorTot_pit e a soma comissão
                     'Atribuir a comissão valor da soma comissão - (propostaItens.ValorTot_pit - propostaItensValTotalCalculo)
                     lstPropostaComissaoLinq.Last.ValComissao_pcs = propostaValorTotal - (propostaComissaoValComissao - propostaItensValTotalCalculo)

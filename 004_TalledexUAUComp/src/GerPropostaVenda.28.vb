@@ -314,7 +314,7 @@ Partial Public Class GerPropostaVenda
         infoPropostaVenda = RetornaInfoPropostaDeVenda(numProposta)
 
         'Valida se a proposta está ativa
-        If infoPropostaVenda.Status_pven <> StatusPropostaDeVenda.Ativa Then
+        If infoPropostaVenda.Status_pven <> EnumStatusProposta.Ativa Then
             ' A proposal that is not active is reported with a message but flagged as successful.
             ' Callers must check the messages to tell that nothing was approved.
             resultado.AddMensagem("A proposta " & Str(infoPropostaVenda.NumProp_pven) & " está com status diferente de ativa e por isso não poderá ser aprovada.")
@@ -401,8 +401,8 @@ Partial Public Class GerPropostaVenda
             .UsrAprov_pven = usuarioLogin
             .DataConf_pven = Date.Now
             .UsrConf_pven = usuarioLogin
-            .StatusAprov_pven = StatusAprovPropostaDeVenda.Aprovada
-            .Status_pven = StatusPropostaDeVenda.Confirmada
+            .StatusAprov_pven = EnumStatusAprovProposta.AprovadaUsuario
+            .Status_pven = EnumStatusProposta.Confirmada
         End With
 
         ' Passes the user who registered the proposal, not the approving user. The approving user

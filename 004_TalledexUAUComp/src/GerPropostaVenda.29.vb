@@ -301,7 +301,7 @@ Partial Public Class GerPropostaVenda
         Dim retorno As New PropostaParcelaRecebida
         Try
             With retorno
-                .Load($"SELECT * FROM PropostaParcelaRecebida WHERE NumProp_ppr = {proposta}")
+                .LoadFromSqlRepository($"SELECT * FROM PropostaParcelaRecebida WHERE NumProp_ppr = {proposta}")
             End With
             Return retorno
         Catch ex As Exception

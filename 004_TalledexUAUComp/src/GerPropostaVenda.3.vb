@@ -114,9 +114,9 @@ Partial Public Class GerPropostaVenda
                                           oPropItensData.Prod_pit,
                                           oPropItensData.NumPer_pit,
                                           UsrLogin, Date.Now, _
-                                          voltarParaStatusDisponivelObjetivaVenda:=False, _
-                                          permitirStatusDefinidoCaminhoFluxo:=True, _
-                                          mensagemStatus:=GerVenda.EnumMensagemStatusUnidade.PropostaVenda)
+                                          blnEmVenda:=False, _
+                                          GravarHistoricoUnidade:=True, _
+                                          MotivoStatus:=GerVenda.EnumMensagemStatusUnidade.PropostaVenda)
             Next
 
             If Not oPropItens Is Nothing Then
@@ -234,9 +234,9 @@ Partial Public Class GerPropostaVenda
                         oPropClInfo = CType(oPropCL, _PropostaClientes).GetInfoData()
 
                         dadosFilaCorretor = oGerLocalAtendFila.ConsultarLocalAtendimentoFilaCorretorPorCorretorDataProspect(
-                            GerLocalAtendimentoFila.EnumOrderFilaCorretor.stand,
+                            GerLocalAtendimentoFila.EnumOrderFilaCorretor.ChaveStand,
                             GerLocalAtendimentoFila.EnumConsultaStatusStand.Todos,
-                            GerLocalAtendimentoFila.EnumConsultaStatusStandFilaCorretor.Ativo,
+                            GerLocalAtendimentoFila.EnumConsultaStatusStandFilaCorretor.Ocupado,
                             CDate(Date.Now.ToString("dd/MM/yyyy")), oPropVendaInfo.CodPesVendedor_pven, oPropClInfo.NumPptCliente_pcli)
 
                         If Not dadosFilaCorretor.DefaultView.EOF Then

@@ -145,19 +145,19 @@ Partial Public Class GerPropostaVenda
 
                 If String.IsNullOrWhiteSpace(parcGeradas.tipoVencimentoParcela) Then
                     stbMensagem.AppendLine("A frequência de vencimento da parcela não foi informada.")
-                ElseIf oTipoVencInfo.FirstOrDefault(Function(pInfo) pInfo.Codigo_tv = parcGeradas.tipoVencimentoParcela) Is Nothing Then
+                ElseIf oTipoVencInfo.FirstOrDefault(Function(pInfo) pInfo.Cod_tv = parcGeradas.tipoVencimentoParcela) Is Nothing Then
                     stbMensagem.AppendLine("A frequência de vencimento da parcela informada não existe.")
                 End If
 
                 If String.IsNullOrWhiteSpace(parcGeradas.planoIndexReajuste) Then
                     stbMensagem.AppendLine("O índice do plano indexador de reajuste da parcela não foi informado.")
-                ElseIf oIndicesInfo.FirstOrDefault(Function(pInfo) pInfo.Codigo_idx = parcGeradas.planoIndexReajuste) Is Nothing Then
+                ElseIf oIndicesInfo.FirstOrDefault(Function(pInfo) pInfo.Cod_idx = parcGeradas.planoIndexReajuste) Is Nothing Then
                     stbMensagem.AppendLine("O índice do plano indexador de reajuste da parcela informado não existe.")
                 End If
 
                 ' A value of zero or less means no preferred receipt method, so the lookup is
                 ' skipped only in that case.
-                If parcGeradas.meioPreferencialRecebimento > 0 AndAlso oMeiosDeRecebimentoInfo.FirstOrDefault(Function(pInfo) pInfo.Numero_Mdr = parcGeradas.meioPreferencialRecebimento) Is Nothing Then
+                If parcGeradas.meioPreferencialRecebimento > 0 AndAlso oMeiosDeRecebimentoInfo.FirstOrDefault(Function(pInfo) pInfo.Num_Mdr = parcGeradas.meioPreferencialRecebimento) Is Nothing Then
                     stbMensagem.AppendLine("O meio preferencial de recebimento da parcela informado não existe.")
                 End If
 

@@ -41,7 +41,7 @@ Partial Public Class GerPropostaVenda
 
     Public Enum EnumStatusProposta
         ''' <summary>
-        ''' Values run 1 to 6; 0 matches no status.
+        ''' Values run 1 to 7; 0 matches no status.
         ''' </summary>
         Ativa = 1
         Confirmada
@@ -49,7 +49,58 @@ Partial Public Class GerPropostaVenda
         Cancelada
         Vendida
         Quitada
+        Enviada
     End Enum
+
+    ''' <summary>
+    ''' Status_pven of the proposals that hold their units: the ones VoltarStatusUnidade leaves out
+    ''' of (3, 4, 5).
+    ''' </summary>
+    Public Enum EnumStatusPermitidos
+        EmDigitacao = EnumStatusProposta.Ativa
+        Confirmada = EnumStatusProposta.Confirmada
+        Implantacao = EnumStatusProposta.Quitada
+    End Enum
+
+    ''' <summary>Vendido_unid codes, as GerPersonalizacoes.EnumStatusUnidade.</summary>
+    Public Enum EnumVendido
+        Disponível = GerPersonalizacoes.EnumStatusUnidade.Disponivel
+        Quitado = GerPersonalizacoes.EnumStatusUnidade.Quitado
+        Suspenso = GerPersonalizacoes.EnumStatusUnidade.Suspenso
+    End Enum
+
+    ''' <summary>
+    ''' StatusPixCob_Ptc codes (PixStatusCob): 32 removed as the proposal was deleted, 33 removed
+    ''' as the proposal expired.
+    ''' </summary>
+    Public Enum TransactionStatus
+        Cancelado = 32
+        Expirado = 33
+    End Enum
+
+    Public Enum EnumStatusPix
+        Expirado = TransactionStatus.Expirado
+    End Enum
+
+    ''' <summary>TipoVenda_pven: 5 for a shopping-centre rental.</summary>
+    Public Enum EnumTipoVenda
+        Shopping = 5
+    End Enum
+
+    ''' <summary>
+    ''' TipoVenda_pven codes past the ones the API lists (0 to 5).
+    ''' </summary>
+    Public Enum EnumTipoContrato
+        Permuta = 8
+    End Enum
+
+    Public Class Enumerados
+        Public Enum TipoVendaPropostaEnum
+            Shopping = EnumTipoVenda.Shopping
+            Financiada = 6
+            ParcelaFuturoAVista = 7
+        End Enum
+    End Class
 
     Public Enum EnumTipoPgtoComissao
         Direta

@@ -538,7 +538,7 @@ Partial Public Class GerVenda
 
             ' The send runs on a background task and this method returns without waiting. Errors
             ' raised while sending are not seen by the Catch below.
-            Task.Factory.StartNew(Sub() webhookServicesClient.EnviarWebhook("distrato_venda", tabelaWebhook))
+            Task.Factory.StartNew(Sub() webhookServicesClient.Emitir("distrato_venda", tabelaWebhook))
             Return
         Catch
         Finally
@@ -625,7 +625,7 @@ Partial Public Class GerVenda
                 webhookServicesClient = FabricaServicos.CriarInstanciaObjeto(Of IWebhookServicesClientCore)()
                 tabelaWebhook = MetodosGerais.RetornaDataTable(dadosWebhook, "vendaCessao")
 
-                Task.Factory.StartNew(Sub() webhookServicesClient.EnviarWebhook("cessao_venda", tabelaWebhook))
+                Task.Factory.StartNew(Sub() webhookServicesClient.Emitir("cessao_venda", tabelaWebhook))
 
             End If
 
@@ -701,7 +701,7 @@ Partial Public Class GerVenda
                 tabelaWebhook = MetodosGerais.RetornaDataTable(dadosWebhook, "vendas")
 
                 ' Background send; the method does not wait for it.
-                Task.Factory.StartNew(Sub() webhookServicesClient.EnviarWebhook("insert_venda", tabelaWebhook))
+                Task.Factory.StartNew(Sub() webhookServicesClient.Emitir("insert_venda", tabelaWebhook))
 
             End If
 

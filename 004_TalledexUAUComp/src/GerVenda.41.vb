@@ -99,7 +99,7 @@ Partial Public Class GerVenda
             End With
 
 
-            entity.LoadFromSqlRepositoryParameters(sql.ToString)
+            entity.LoadFromSqlRepository(sql.ToString)
 
             Return entity
         Catch ex As Exception

@@ -4,9 +4,10 @@
 ''' </summary>
 
 Partial Public Class PessoasDocInfo
-    ''' <summary>Tipo_Doc: 1 identity card (RG), 3 professional body registration (OC), 4 driving licence (CNH).</summary>
+    ''' <summary>Tipo_Doc: 1 identity card (RG), 2 civil identity register (RIC), 3 professional body registration (OC), 4 driving licence (CNH).</summary>
     Public Enum TipoDocumento
         Identidade = 1
+        Seguro_Desemprego = 2
         OC = 3
         CNH = 4
     End Enum
@@ -16,6 +17,7 @@ Partial Public Class PesFisInfo
     ''' <summary>The same Tipo_Doc codes, for the documents kept with the person's personal details.</summary>
     Public Enum TipoDocumento
         Identidade = PessoasDocInfo.TipoDocumento.Identidade
+        Seguro_Desemprego = PessoasDocInfo.TipoDocumento.Seguro_Desemprego
         OC = PessoasDocInfo.TipoDocumento.OC
         CNH = PessoasDocInfo.TipoDocumento.CNH
     End Enum

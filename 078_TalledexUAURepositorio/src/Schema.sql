@@ -3242,6 +3242,8 @@ CREATE TABLE [ConfigAvaliacaoAtendimento] (
     [Mensagem_caa] NTEXT,
     [AtInat_caa] TINYINT,
     [DataAlt_caa] DATETIME,
+    [EmailRemetenteCorp_caa] VARCHAR(150),
+    [EmailCco_caa] VARCHAR(150),
     PRIMARY KEY ([Num_caa])
 );
 CREATE TABLE [ConfigCapVendaEmpresa] (

@@ -11,6 +11,17 @@ Public Class UnidadePer
     Implements IListable
 
     ''' <summary>
+    ''' Names of the tables that queries on UnidadePer join, as Joins.Add takes them.
+    ''' </summary>
+    <ComVisible(False)>
+    Public Class Entities
+        Public Const Empresas As String = "Empresas"
+        Public Const Obras As String = "Obras"
+        Public Const PlanProd As String = "PlanProd"
+        Public Const ObraBlocoEtapa As String = "ObraBlocoEtapa"
+    End Class
+
+    ''' <summary>
     ''' Private, so listing code reaches DefaultView only through the IListable interface.
     ''' </summary>
     Private ReadOnly Property PrivateRegistros() As UAUrecordset Implements IListable.Registros

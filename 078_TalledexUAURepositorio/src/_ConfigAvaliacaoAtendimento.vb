@@ -719,6 +719,8 @@ Public MustInherit Class _ConfigAvaliacaoAtendimento
 		Public Const [Mensagem_caa] As String = "Mensagem_caa"
 		Public Const [AtInat_caa] As String = "AtInat_caa"
 		Public Const [DataAlt_caa] As String = "DataAlt_caa"
+		Public Const [EmailRemetenteCorp_caa] As String = "EmailRemetenteCorp_caa"
+		Public Const [EmailCco_caa] As String = "EmailCco_caa"
 	End Class
 	
 	''' <summary>

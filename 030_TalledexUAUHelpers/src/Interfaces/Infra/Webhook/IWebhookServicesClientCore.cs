@@ -10,6 +10,10 @@ namespace Talledex.UAU.Interfaces.Infra.Webhook
     {
         void Emitir(string evento, DataTable dados);
 
+        void WebhookRequest<T>(T dados, string evento);
+
+        void Post(DataTable dados);
+
         Task EnviarEstornoRecebimentoVendaAsync(DataTable recebimentos);
     }
 }
