@@ -23,6 +23,11 @@ Public Class ControleComissaoDTO
 
     Public Property DataVenda As Date
 
+    ''' <summary>
+    ''' Due date of the commission; filled only where the query returns a DataVencimento column.
+    ''' </summary>
+    Public Property DataVencimento As Date
+
     Public Property ValorVenda As Double
 
     Public Property Chave As String

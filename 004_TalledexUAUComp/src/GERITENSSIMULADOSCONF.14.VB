@@ -109,7 +109,7 @@ Partial Public Class GerItensSimuladosConf
                         resultadoExecucao.AddMensagem(Msg)
                         Return resultadoExecucao
                     End If
-                    GravarListaVinculoItensCompraReaproveitados(vincItemCompraReja, codigoPedido, Enumeradores.TipoPedido.Insumo)
+                    GravarListaVinculoItensCompraReaproveitados(vincItemCompraReja, codigoPedido, Enumeradores.TipoPedido.Material)
 
                     descEmpresaObra = "Empresa : " & eqq.Empresa_Ped & " - " & controleEmpresa.ConsultarEmpresaChave(eqq.Empresa_Ped).Desc_emp & vbNewLine
                     descEmpresaObra = descEmpresaObra & "Obra    : " & eqq.Obra_Ped & " - " & controleObra.ConsultarObraPorChave(eqq.Empresa_Ped, eqq.Obra_Ped).Descr_obr & vbNewLine

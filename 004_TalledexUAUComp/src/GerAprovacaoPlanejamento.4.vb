@@ -178,6 +178,50 @@ Partial Public Class GerAprovacaoPlanejamento
         End Try
     End Function
 
+    ''' <summary>
+    ''' Rejects (status 2) the pending planning approval requests of a quotation's simulation and
+    ''' supplier, with motivo as their note, and their items as RecusarTodosItensSolicitacaoPlanejamento
+    ''' does. A supplier of -1 takes the requests of every supplier.
+    ''' </summary>
+    Public Function RecusarSolicitacaoAprovacaoCotacao(ByVal empresa As Short, ByVal cotacao As Integer, ByVal simulacao As Integer, ByVal fornecedor As Integer, ByVal motivo As String) As ResultadoExecucao
+        Dim objSap As New SolicitacaoAprovacaoPlanejamento
+        Dim objSapInfo As SolicitacaoAprovacaoPlanejamentoInfo
+        Dim Resultado As New ResultadoExecucao
+
+        Try
+            Resultado.Sucesso = True
+            With objSap
+                .Where.Empresa_sap.Value = empresa
+                .Where.NumCot_sap.Value = cotacao
+                .Where.NumSimu_sap.Value = simulacao
+                If fornecedor <> -1 Then
+                    .Where.CodForn_sap.Value = fornecedor
+                End If
+                .Where.StatusAprovacao_sap.Value = TipoStatusAprovacao.Pendente
+                .Query.Load("AND")
+            End With
+
+            While Not objSap.DefaultView.EOF And Resultado.Sucesso
+                objSapInfo = objSap.GetInfoData()
+
+                Resultado = RecusarTodosItensSolicitacaoPlanejamento(objSapInfo.Num_sap)
+
+                If Resultado.Sucesso Then
+                    objSapInfo.StatusAprovacao_sap = 2
+                    objSapInfo.DataAprovacao_sap = Now
+                    objSapInfo.Observacao_sap = motivo
+                    Resultado = AlterarSolicitacaoAprovacaoPlanejamento(objSapInfo)
+                End If
+
+                objSap.MoveNext()
+            End While
+
+            Return Resultado
+        Catch ex As Exception
+            Throw
+        End Try
+    End Function
+
     Public Function RecusarTodosItensSolicitacaoPlanejamento(ByVal codigoSap As Integer) As ResultadoExecucao
         Dim Resultado = New ResultadoExecucao
         Dim strql = New StringBuilder

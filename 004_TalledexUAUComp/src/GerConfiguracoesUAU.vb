@@ -148,6 +148,14 @@ Partial Public Class GerConfiguracoesUAU
     End Function
 
     ''' <summary>
+    ''' Indica se o responsável recebe aviso por e-mail quando o telefone ou o e-mail de um
+    ''' prospect já está em outro (WEnviarEmailResponsavel; sem a configuração, não envia).
+    ''' </summary>
+    Public Function EnviarEmailResponsavel() As Boolean
+        Return ConsultarConfigGerais("ConfGeral", "WEnviarEmailResponsavel", "Não") = "Sim"
+    End Function
+
+    ''' <summary>
     ''' Casas decimais de quantidade e preço unitário (WQtdeCasasDec e WPreUnitCasasDec).
     ''' </summary>
     Public Function ObterConfiguracaoDeCasasDecimais() As CasaDecimal
@@ -157,6 +165,15 @@ Partial Public Class GerConfiguracoesUAU
         If IsNumeric(qtde) Then casaDecimal.Qtde = CByte(qtde)
         If IsNumeric(preco) Then casaDecimal.Preco = CByte(preco)
         Return casaDecimal
+    End Function
+
+    ''' <summary>
+    ''' Tipo de busca do preço meta, comparado a TipoPM_PrecoMeta: 0 por UF, 1 por empresa e obra
+    ''' (WTipoPrecoMeta; sem a configuração, 0).
+    ''' </summary>
+    Public Function ConsultaTipoPrecoMeta() As Byte
+        Dim valor As String = ConsultarConfigGerais("ConfGeral", "WTipoPrecoMeta", "0")
+        Return If(IsNumeric(valor), CByte(valor), CByte(0))
     End Function
 
     ''' <summary>

@@ -273,6 +273,56 @@ Public Class GerContratos
                              "WHERE Empresa_AdCont = @Empresa_AdCont AND Obra_AdCont = @Obra_AdCont AND NumProc_AdCont = @NumProc_AdCont AND Contrato_AdCont = @Contrato_AdCont", params)
     End Sub
 
+    ''' <summary>
+    ''' Applies to one advance of the process its share (valoresDivididos, keyed by contract) of a
+    ''' discount (acrescimo False, Total_AdCont goes down) or surcharge (acrescimo True, it goes up),
+    ''' rounded to precisao digits. False with mensagemErro when the contract has no share, the
+    ''' advance is not found, or the new total would fall below 0 or above totalProcesso (the process
+    ''' value after the adjustment). With somenteValidar nothing is written.
+    ''' </summary>
+    Public Function AplicarDescontoAdiantamento(ByVal empresa As Short, ByVal obra As String, ByVal contrato As Integer, ByVal numAdiant As Integer,
+                                                ByVal valoresDivididos As GerirListaEntidade, ByVal acrescimo As Boolean, ByVal precisao As Integer,
+                                                ByVal somenteValidar As Boolean, ByVal totalProcesso As Double, ByVal processo As Integer,
+                                                ByRef mensagemErro As String) As Boolean
+        Dim objAdiant As New AdiantamentoContrato
+        Dim params As New System.Collections.Specialized.ListDictionary
+        Dim parte As Double
+        Dim novoTotal As Double
+
+        If Not valoresDivididos.ObterValor(CStr(contrato), parte) Then
+            mensagemErro = String.Format("O contrato {0} não possui valor a aplicar no adiantamento {1}.", contrato, numAdiant)
+            Return False
+        End If
+
+        params.Add(AdiantamentoContrato.Parameters.Empresa_AdCont, empresa)
+        params.Add(AdiantamentoContrato.Parameters.Obra_AdCont, obra)
+        params.Add(AdiantamentoContrato.Parameters.NumProc_AdCont, processo)
+        params.Add(AdiantamentoContrato.Parameters.Contrato_AdCont, contrato)
+        params.Add(AdiantamentoContrato.Parameters.Num_AdCont, numAdiant)
+        objAdiant.LoadFromSql("SELECT Total_AdCont FROM AdiantamentoContrato " &
+                              "WHERE Empresa_AdCont = @Empresa_AdCont AND Obra_AdCont = @Obra_AdCont AND NumProc_AdCont = @NumProc_AdCont " &
+                              "AND Contrato_AdCont = @Contrato_AdCont AND Num_AdCont = @Num_AdCont", params)
+        If objAdiant.RowCount = 0 Then
+            mensagemErro = String.Format("O adiantamento {0} do contrato {1} não foi encontrado no processo {2}.", numAdiant, contrato, processo)
+            Return False
+        End If
+
+        novoTotal = Math.Round(CDbl(objAdiant.GetColumn("Total_AdCont")) + If(acrescimo, parte, -parte), precisao)
+        If novoTotal < 0 OrElse novoTotal > totalProcesso Then
+            mensagemErro = String.Format("O novo total do adiantamento {0} do contrato {1} ({2}) fica fora do valor do processo ({3}).", numAdiant, contrato, novoTotal, totalProcesso)
+            Return False
+        End If
+
+        If Not somenteValidar Then
+            params.Add(AdiantamentoContrato.Parameters.Total_AdCont, novoTotal)
+            objAdiant.ExecuteSql("UPDATE AdiantamentoContrato SET Total_AdCont = @Total_AdCont " &
+                                 "WHERE Empresa_AdCont = @Empresa_AdCont AND Obra_AdCont = @Obra_AdCont AND NumProc_AdCont = @NumProc_AdCont " &
+                                 "AND Contrato_AdCont = @Contrato_AdCont AND Num_AdCont = @Num_AdCont", params)
+        End If
+
+        Return True
+    End Function
+
 #Region "IDisposable Support"
     Private disposedValue As Boolean
 

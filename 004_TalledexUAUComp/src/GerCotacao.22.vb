@@ -24,8 +24,8 @@ Partial Public Class GerCotacao
             Dim dto As New DtoDadosAprovacaoSimulacao
 
             With dto
-                .TipoDoProcesso = Enums.TipoAplicacaoAlcadaAprovacao.Cotacao
-                .EstruturaAprovacao = EstruturasAprovadoras.Cotacao
+                .TipoDoProcesso = EnTipoAprovacao.Simulacao
+                .EstruturaAprovacao = EnTipoAprovacaoDepto.SimulacaoCompra
                 .Acao = EnAcao.Aprovacao
                 ' CType to Short throws OverflowException for a company code outside
                 ' -32768..32767.

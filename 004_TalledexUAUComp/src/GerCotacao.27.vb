@@ -34,6 +34,20 @@ Partial Public Class GerCotacao
         codigoMaximo = 0
         qtdeDeFornecedores = 1
     End Enum
+    ''' <summary>
+    ''' Supplier slot (NForn_Item) given to the items when the first supplier takes the place of
+    ''' COD_FORN_FIXO: 1, the highest slot (0 with no supplier) plus one.
+    ''' </summary>
+    Public Enum TipoItemCotMat
+        Material = 1
+    End Enum
+    ''' <summary>
+    ''' Supplier slot (NForn_ItemServ) of the first supplier on a service quotation, as in
+    ''' TipoItemCotMat.
+    ''' </summary>
+    Public Enum TipoItemCotServ
+        Servico = 1
+    End Enum
 
     ''' <summary>
     ''' Values are explicit, so members can be reordered safely; changing a value changes which

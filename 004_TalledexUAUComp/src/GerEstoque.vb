@@ -32,89 +32,89 @@ Partial Public Class GerEstoque
         Dim objeto As New FEstoque
         Dim sbOutrosFiltros As New Text.StringBuilder
         With objeto
-            .Query.AddResultColumn(.Empresa_est)
-            .Query.AddResultColumn(.Obra_Est)
-            .Query.AddResultColumn(.Ins_Est)
+            .Query.AddResultColumn(.ColumnNames.Empresa_est)
+            .Query.AddResultColumn(.ColumnNames.Obra_Est)
+            .Query.AddResultColumn(.ColumnNames.Ins_Est)
             ' InsumosGeral is left-joined, so an item missing there still appears with fixed text
             ' as its description.
-            .Query.AddResultExpression("COALESCE(InsumosGeral.Descr_ins, 'Insumo InexistEste')", .Descr_Ins.Alias)
-            .Query.AddResultColumn(.UnidProc_Item)
-            .Query.AddResultColumn(.CapAplic_Ins)
-            .Query.AddResultColumn(.Cap_ins)
-            .Query.AddResultColumn(.Categ_ins)
-            .Query.AddResultColumn(.CategMovFin_ins)
-            .Query.AddResultColumn(.AtInat_cmf)
+            .Query.AddResultExpression("COALESCE(InsumosGeral.Descr_ins, 'Insumo InexistEste')", InsumosGeral.ColumnNames.Descr_ins)
+            .Query.AddResultColumn(Itens_Proc.ColumnNames.UnidProc_Item)
+            .Query.AddResultColumn(InsumosGeral.ColumnNames.CapAplic_Ins)
+            .Query.AddResultColumn(InsumosGeral.ColumnNames.Cap_ins)
+            .Query.AddResultColumn(InsumosGeral.ColumnNames.Categ_ins)
+            .Query.AddResultColumn(InsumosGeral.ColumnNames.CategMovFin_ins)
+            .Query.AddResultColumn(CategoriasDeMovFin.ColumnNames.AtInat_cmf)
 
             ' With a location filter, the quantity comes from the per-location stock row instead
             ' of the total stock quantity.
             If codigosLocalizacao = "" Then
-                .Query.AddResultExpression("SUM(ROUND(" & .Qtde_Est.Name & ", CasaDecQtde_ProcPar))", .Qtde_Est.Alias)
+                .Query.AddResultExpression("SUM(ROUND(" & .ColumnNames.Qtde_Est & ", CasaDecQtde_ProcPar))", .ColumnNames.Qtde_Est)
             Else
-                .Query.AddResultExpression("SUM(ROUND(" & .QtdeEst_LocEst.Name & ", CasaDecQtde_ProcPar))", .Qtde_Est.Alias)
+                .Query.AddResultExpression("SUM(ROUND(" & LocalInsEstoque.ColumnNames.QtdeEst_LocEst & ", CasaDecQtde_ProcPar))", .ColumnNames.Qtde_Est)
             End If
             ' This is the quantity-weighted average price. For example, 10 at 2.00 plus 30 at 4.00
             ' gives (20 + 120) / 40 = 3.50, rounded to the process's price decimals.
-            .Query.AddResultExpression("ROUND((SUM((" & .ValPrecoUnit_est.Name & ") *(" & .Qtde_est.Name & ")) / SUM(" & .Qtde_est.Name & ")),CasaDecPreco_ProcPar)", .ValPrecoUnit_est.Alias)
-            .Query.AddResultExpression("ROUND(SUM(" & .ValPrecoUnit_est.Name & " * " & .Qtde_est.Name & "),2)", "Total")
-            .Query.AddResultColumn(.CasaDecQtde_ProcPar)
-            .Query.AddResultColumn(.CasaDecPreco_ProcPar)
+            .Query.AddResultExpression("ROUND((SUM((" & .ColumnNames.ValPrecoUnit_est & ") *(" & .ColumnNames.Qtde_est & ")) / SUM(" & .ColumnNames.Qtde_est & ")),CasaDecPreco_ProcPar)", .ColumnNames.ValPrecoUnit_est)
+            .Query.AddResultExpression("ROUND(SUM(" & .ColumnNames.ValPrecoUnit_est & " * " & .ColumnNames.Qtde_est & "),2)", "Total")
+            .Query.AddResultColumn(DadosProcParam.ColumnNames.CasaDecQtde_ProcPar)
+            .Query.AddResultColumn(DadosProcParam.ColumnNames.CasaDecPreco_ProcPar)
 
             ' The inner join drops stock rows with no process item and supplies the unit used in
             ' grouping.
-            .Joins.Add(.joins.Itens_Proc, JoinParameter.enumJoinType.Inner)
-            .Joins.Itens_Proc.Empresa_est.JoinColumn = .joins.Itens_Proc.Empresa_item.Name
-            .Joins.Itens_Proc.Obra_Est.JoinColumn = .joins.Itens_Proc.ObraProc_Item.Name
-            .Joins.Itens_Proc.Ins_Est.JoinColumn = .joins.Itens_Proc.CodInsProc_Item.Name
-            .Joins.Itens_Proc.NumProc_Est.JoinColumn = .joins.Itens_Proc.NumProc_Item.Name
+            .Joins.Add("Itens_Proc", JoinParameter.enumJoinType.Inner)
+            .Joins("Itens_Proc").Empresa_est.JoinColumn = Itens_Proc.ColumnNames.Empresa_item
+            .Joins("Itens_Proc").Obra_Est.JoinColumn = Itens_Proc.ColumnNames.ObraProc_Item
+            .Joins("Itens_Proc").Ins_Est.JoinColumn = Itens_Proc.ColumnNames.CodInsProc_Item
+            .Joins("Itens_Proc").NumProc_Est.JoinColumn = Itens_Proc.ColumnNames.NumProc_Item
 
-            .Joins.Add(.joins.DadosProcParam, JoinParameter.enumJoinType.Left)
-            .Joins.DadosProcParam.Empresa_est.JoinColumn = .joins.DadosProcParam.Empresa_ProcPar.Name
-            .Joins.DadosProcParam.Obra_Est.JoinColumn = .joins.DadosProcParam.Obra_ProcPar.Name
-            .Joins.DadosProcParam.NumProc_Est.JoinColumn = .joins.DadosProcParam.NumProc_ProcPar.Name
+            .Joins.Add("DadosProcParam", JoinParameter.enumJoinType.Left)
+            .Joins("DadosProcParam").Empresa_est.JoinColumn = DadosProcParam.ColumnNames.Empresa_ProcPar
+            .Joins("DadosProcParam").Obra_Est.JoinColumn = DadosProcParam.ColumnNames.Obra_ProcPar
+            .Joins("DadosProcParam").NumProc_Est.JoinColumn = DadosProcParam.ColumnNames.NumProc_ProcPar
 
-            .Joins.Add(.joins.InsumosGeral, JoinParameter.enumJoinType.Left)
-            .Joins.InsumosGeral.Ins_Est.JoinColumn = .joins.InsumosGeral.Cod_ins.Name
+            .Joins.Add("InsumosGeral", JoinParameter.enumJoinType.Left)
+            .Joins("InsumosGeral").Ins_Est.JoinColumn = InsumosGeral.ColumnNames.Cod_ins
 
-            .Joins.Add(.joins.CategoriasDeMovFin, JoinParameter.enumJoinType.Left)
-            .Joins.CategoriasDeMovFin.AddJoinCondition(.Joins.InsumosGeral, .joins.InsumosGeral.CategMovFin_ins, WhereParameter.Operand.Equal).JoinColumn = .joins.CategoriasDeMovFin.Codigo_cmf.Name
+            .Joins.Add("CategoriasDeMovFin", JoinParameter.enumJoinType.Left)
+            .Joins("CategoriasDeMovFin").AddJoinCondition(.Joins("InsumosGeral"), InsumosGeral.Parameters.CategMovFin_ins, WhereParameter.Operand.Equal).JoinColumn = CategoriasDeMovFin.ColumnNames.Codigo_cmf
 
             ' Quotes are doubled because the value is embedded in the SQL literal. The inner join
             ' keeps only stock of the company/site pairs that fn_ListEmpObr expands from the
             ' comma-separated list.
-            .Joins.Add("SELECT * FROM fn_ListEmpObr('" & Replace(codigoEmpresaObra, "'", "''") & "',',')", .joins.EmpObras, JoinParameter.enumJoinType.Inner, True)
-            .Joins.EmpObras.Empresa_est.JoinColumn = .joins.EmpObras.Empresa.Name
-            .Joins.EmpObras.Obra_Est.JoinColumn = .joins.EmpObras.Obra.Name
+            .Joins.Add("SELECT * FROM fn_ListEmpObr('" & Replace(codigoEmpresaObra, "'", "''") & "',',')", "EmpObras", JoinParameter.enumJoinType.Inner, True)
+            .Joins("EmpObras").Empresa_est.JoinColumn = "Empresa"
+            .Joins("EmpObras").Obra_Est.JoinColumn = "Obra"
 
             If codigoCategorias <> "" Then
-                .Joins.Add(.joins.CategoriasdeInsumo, JoinParameter.enumJoinType.Left)
-                .Joins.CategoriasdeInsumo.AddJoinCondition(.Joins.InsumosGeral, .joins.InsumosGeral.Categ_ins, WhereParameter.Operand.Equal).JoinColumn = .joins.CategoriasdeInsumo.Codigo_cger.Name
+                .Joins.Add("CategoriasDeInsumo", JoinParameter.enumJoinType.Left)
+                .Joins("CategoriasDeInsumo").AddJoinCondition(.Joins("InsumosGeral"), InsumosGeral.Parameters.Categ_ins, WhereParameter.Operand.Equal).JoinColumn = CategoriasDeInsumo.ColumnNames.Codigo_cger
                 ' Quotes are stripped and the list is re-quoted item by item. For example, "A,B"
                 ' becomes 'A','B'.
-                .Query.AddWhereParemeter(, .Categ_ins, Data.SqlDbType.VarChar, WhereParameter.Operand.DifferentLIKE, String.Format("'{0}'", String.Join("','", codigoCategorias.Replace("'", "").Split(","c).ToArray())))
+                .Query.AddWhereParemeter(WhereParameter.Conj.UseDefault, InsumosGeral.ColumnNames.Categ_ins, Data.SqlDbType.VarChar, WhereParameter.Operand.DifferentLIKE, String.Format("'{0}'", String.Join("','", codigoCategorias.Replace("'", "").Split(","c).ToArray())))
             End If
 
             If codigoInsumos <> "" Then
-                .Query.AddWhereParemeter(, .Ins_Est, Data.SqlDbType.VarChar, WhereParameter.Operand.DifferentLIKE, codigoInsumos)
+                .Query.AddWhereParemeter(WhereParameter.Conj.UseDefault, .ColumnNames.Ins_Est, Data.SqlDbType.VarChar, WhereParameter.Operand.DifferentLIKE, codigoInsumos)
             End If
 
             If codigosLocalizacao <> "" Then
-                .joins.Add(.joins.LocalInsEstoque, JoinParameter.enumJoinType.Inner)
-                .Joins.LocalInsEstoque.Empresa_est.JoinColumn = .joins.LocalInsEstoque.Empresa_LocEst.Name
-                .Joins.LocalInsEstoque.NumEst_Est.JoinColumn = .joins.LocalInsEstoque.NumEst_LocEst.Name
-                .Joins.LocalInsEstoque.Ins_Est.JoinColumn = .joins.LocalInsEstoque.CodIns_LocEst.Name
+                .joins.Add("LocalInsEstoque", JoinParameter.enumJoinType.Inner)
+                .Joins("LocalInsEstoque").Empresa_est.JoinColumn = LocalInsEstoque.ColumnNames.Empresa_LocEst
+                .Joins("LocalInsEstoque").NumEst_Est.JoinColumn = LocalInsEstoque.ColumnNames.NumEst_LocEst
+                .Joins("LocalInsEstoque").Ins_Est.JoinColumn = LocalInsEstoque.ColumnNames.CodIns_LocEst
                 ' Location stock is also matched on the process unit, so quantities held under
                 ' another unit are not mixed in.
-                .Joins.LocalInsEstoque.AddJoinCondition(.Joins.Itens_Proc, .joins.Itens_Proc.UnidProc_Item, WhereParameter.Operand.Equal).JoinColumn = .joins.LocalInsEstoque.CodUn_LocEst.Name
-                .Query.AddWhereParemeter(, .joins.LocalInsEstoque.CodLocArm_LocEst, Data.SqlDbType.VarChar, WhereParameter.Operand.DifferentLIKE, codigosLocalizacao)
+                .Joins("LocalInsEstoque").AddJoinCondition(.Joins("Itens_Proc"), Itens_Proc.Parameters.UnidProc_Item, WhereParameter.Operand.Equal).JoinColumn = LocalInsEstoque.ColumnNames.CodUn_LocEst
+                .Query.AddWhereParemeter(WhereParameter.Conj.UseDefault, LocalInsEstoque.ColumnNames.CodLocArm_LocEst, Data.SqlDbType.VarChar, WhereParameter.Operand.DifferentLIKE, codigosLocalizacao)
             End If
 
             ' Zero, the default, or a negative value applies no decimal-places filter.
             If casaDecQtde > 0 Then
-                .Query.AddWhereParemeter(, .CasaDecQtde_ProcPar, Data.SqlDbType.Int, WhereParameter.Operand.Equal, casaDecQtde)
+                .Query.AddWhereParemeter(WhereParameter.Conj.UseDefault, DadosProcParam.ColumnNames.CasaDecQtde_ProcPar, Data.SqlDbType.Int, WhereParameter.Operand.Equal, casaDecQtde)
             End If
 
             If codigoUnidade <> "" Then
-                .Query.AddWhereParemeter(, .UnidProc_Item, Data.SqlDbType.VarChar, WhereParameter.Operand.DifferentLIKE, codigoUnidade)
+                .Query.AddWhereParemeter(WhereParameter.Conj.UseDefault, Itens_Proc.ColumnNames.UnidProc_Item, Data.SqlDbType.VarChar, WhereParameter.Operand.DifferentLIKE, codigoUnidade)
             End If
 
             ' These are written as literals, not parameters. Only stock-controlled rows (1) with
@@ -325,26 +325,26 @@ Partial Public Class GerEstoque
         Try
             With resultado
                 .Query.Distinct = True
-                .Query.AddResultColumn(.Joins.Itens_Proc.UnidProc_Item.Name)
-                .Query.AddResultColumn(.Descricao_Un)
+                .Query.AddResultColumn(Itens_Proc.ColumnNames.UnidProc_Item)
+                .Query.AddResultColumn(.ColumnNames.Descricao_Un)
 
-                .Joins.Add(.Joins.Itens_Proc, JoinParameter.enumJoinType.Inner)
-                .Joins.Itens_Proc.Cod_Un.JoinColumn = .Joins.Itens_Proc.UnidProc_Item.Name
+                .Joins.Add("Itens_Proc", JoinParameter.enumJoinType.Inner)
+                .Joins("Itens_Proc").Cod_Un.JoinColumn = Itens_Proc.ColumnNames.UnidProc_Item
 
-                .Joins.Add(.Joins.FEstoque, JoinParameter.enumJoinType.Inner)
-                .Joins.FEstoque.AddJoinCondition(.Joins.Itens_Proc, .Joins.Itens_Proc.Empresa_item, WhereParameter.Operand.Equal).JoinColumn = .Joins.FEstoque.Empresa_est.Name
-                .Joins.FEstoque.AddJoinCondition(.Joins.Itens_Proc, .Joins.Itens_Proc.ObraProc_Item, WhereParameter.Operand.Equal).JoinColumn = .Joins.FEstoque.Obra_est.Name
-                .Joins.FEstoque.AddJoinCondition(.Joins.Itens_Proc, .Joins.Itens_Proc.NumProc_Item, WhereParameter.Operand.Equal).JoinColumn = .Joins.FEstoque.NumProc_est.Name
-                .Joins.FEstoque.AddJoinCondition(.Joins.Itens_Proc, .Joins.Itens_Proc.CodInsProc_Item, WhereParameter.Operand.Equal).JoinColumn = .Joins.FEstoque.Ins_est.Name
+                .Joins.Add("FEstoque", JoinParameter.enumJoinType.Inner)
+                .Joins("FEstoque").AddJoinCondition(.Joins("Itens_Proc"), Itens_Proc.Parameters.Empresa_item, WhereParameter.Operand.Equal).JoinColumn = FEstoque.ColumnNames.Empresa_est
+                .Joins("FEstoque").AddJoinCondition(.Joins("Itens_Proc"), Itens_Proc.Parameters.ObraProc_Item, WhereParameter.Operand.Equal).JoinColumn = FEstoque.ColumnNames.Obra_est
+                .Joins("FEstoque").AddJoinCondition(.Joins("Itens_Proc"), Itens_Proc.Parameters.NumProc_Item, WhereParameter.Operand.Equal).JoinColumn = FEstoque.ColumnNames.NumProc_est
+                .Joins("FEstoque").AddJoinCondition(.Joins("Itens_Proc"), Itens_Proc.Parameters.CodInsProc_Item, WhereParameter.Operand.Equal).JoinColumn = FEstoque.ColumnNames.Ins_est
 
                 ' This text starts with INNER JOIN and carries its own WHERE, so it must follow
                 ' the generated SQL. Nothing in this method adds a Where condition to the query.
                 ' Unlike the stock listing, ControlaEst_Est is not filtered here.
                 query.AppendLine(" INNER JOIN ( SELECT * FROM fn_ListEmpObr('" & Replace(codigoEmpresaObra, "'", "''") & "' , ',')) AS  EmpObras 
-          ON " & .Joins.FEstoque.Empresa_est.Name & " =  Empresa   
-          AND " & .Joins.FEstoque.Obra_Est.Name & " = Obra
+          ON " & FEstoque.ColumnNames.Empresa_est & " =  Empresa   
+          AND " & FEstoque.ColumnNames.Obra_Est & " = Obra
   WHERE Status_Est = 0 
-    AND " & .Joins.FEstoque.Ins_Est.Name & " = '" & Replace(codigoInsumo, "'", "''") & "'
+    AND " & FEstoque.ColumnNames.Ins_Est & " = '" & Replace(codigoInsumo, "'", "''") & "'
     AND EXISTS (
 				   SELECT NULL
 					 FROM ItemProcSi

@@ -1685,6 +1685,12 @@ Public Class GerItensCotacao
                 _tipoPedido = Value
             End Set
         End Property
+        ''' <summary>
+        ''' The requisition the item belongs to, matched against NumReq_pedsi of its links, and the
+        ''' action on the item (Acao of ItensCot_tempInfo); held in memory only.
+        ''' </summary>
+        Public Property NumReq_temp() As Integer
+        Public Property Acao() As Byte
         Public Property numAcordoCorporativo() As Integer
             Get
                 Return _numAcordoCorporativo

@@ -15,25 +15,25 @@ Partial Public Class GerItensSimuladosConf
             Dim itenssimulconf As New ItensSimuladosConf
             Dim pedidos As New Pedidos
             With itenscot
-                .Query.AddResultColumn(.Empresa_temp.Name)
-                .Query.AddResultColumn(.Obra_temp.Name)
-                .Query.AddResultColumn(.Cotacao_temp.Name)
-                .Query.AddResultColumn(.NumPedido_temp.Name)
-                .Query.AddResultColumn(pedidos.Tipo_ped.Name)
+                .Query.AddResultColumn(.ColumnNames.Empresa_temp)
+                .Query.AddResultColumn(.ColumnNames.Obra_temp)
+                .Query.AddResultColumn(.ColumnNames.Cotacao_temp)
+                .Query.AddResultColumn(.ColumnNames.NumPedido_temp)
+                .Query.AddResultColumn(pedidos.ColumnNames.Tipo_ped)
                 ' Decimal places come from the joined order rows, so they are aggregated with MAX
                 ' to fit the grouping. Each order yields one row with the largest quantity and
                 ' price precision among its matched rows.
-                .Query.AddResultExpression("MAX(" & pedidos.es.Name & "." & pedidos.CasaDecQtde_Ped.Name & ")", "CasaDecQtde")
-                .Query.AddResultExpression("MAX(" & pedidos.es.Name & "." & pedidos.CasaDecPreco_Ped.Name & ")", "CasaDecPreco")
-                .Joins.Add(pedidos.es.Name, DAL.JoinParameter.enumJoinType.Inner)
-                .Joins(pedidos.es.Name).Empresa_temp.JoinColumn = pedidos.Empresa_ped.Name
-                .Joins(pedidos.es.Name).Obra_temp.JoinColumn = pedidos.Obra_ped.Name
-                .Joins(pedidos.es.Name).NumPedido_temp.JoinColumn = pedidos.Cod_ped.Name
-                .Joins.Add(itenssimulconf.es.Name, DAL.JoinParameter.enumJoinType.Inner)
-                .Joins(itenssimulconf.es.Name).Empresa_temp.JoinColumn = itenssimulconf.Empresa_Simc.Name
-                .Joins(itenssimulconf.es.Name).Obra_temp.JoinColumn = itenssimulconf.Obra_Simc.Name
-                .Joins(itenssimulconf.es.Name).Cotacao_temp.JoinColumn = itenssimulconf.Cotacao_simc.Name
-                .Joins(itenssimulconf.es.Name).Insumo_temp.JoinColumn = itenssimulconf.CodIns_Simc.Name
+                .Query.AddResultExpression("MAX(" & pedidos.QuerySource & "." & pedidos.ColumnNames.CasaDecQtde_Ped & ")", "CasaDecQtde")
+                .Query.AddResultExpression("MAX(" & pedidos.QuerySource & "." & pedidos.ColumnNames.CasaDecPreco_Ped & ")", "CasaDecPreco")
+                .Joins.Add(pedidos.QuerySource, DAL.JoinParameter.enumJoinType.Inner)
+                .Joins(pedidos.QuerySource).Empresa_temp.JoinColumn = pedidos.ColumnNames.Empresa_ped
+                .Joins(pedidos.QuerySource).Obra_temp.JoinColumn = pedidos.ColumnNames.Obra_ped
+                .Joins(pedidos.QuerySource).NumPedido_temp.JoinColumn = pedidos.ColumnNames.Cod_ped
+                .Joins.Add(itenssimulconf.QuerySource, DAL.JoinParameter.enumJoinType.Inner)
+                .Joins(itenssimulconf.QuerySource).Empresa_temp.JoinColumn = itenssimulconf.ColumnNames.Empresa_Simc
+                .Joins(itenssimulconf.QuerySource).Obra_temp.JoinColumn = itenssimulconf.ColumnNames.Obra_Simc
+                .Joins(itenssimulconf.QuerySource).Cotacao_temp.JoinColumn = itenssimulconf.ColumnNames.Cotacao_simc
+                .Joins(itenssimulconf.QuerySource).Insumo_temp.JoinColumn = itenssimulconf.ColumnNames.CodIns_Simc
                 .Where.Empresa_temp.Value = Empresa
                 ' An empty site code drops the site filter, so orders from every site of the
                 ' company are returned.
@@ -57,15 +57,15 @@ Partial Public Class GerItensSimuladosConf
                 .Query.AddWhereParemeter(pedidos.Where.Tipo_ped)
                 ' Every non-aggregated result column, including the order type, must be grouped.
                 ' The result then holds one row per order and not one per quoted item.
-                .Query.AddGroupBy(.Empresa_temp.Name)
-                .Query.AddGroupBy(.Obra_temp.Name)
-                .Query.AddGroupBy(.Cotacao_temp.Name)
-                .Query.AddGroupBy(.NumPedido_temp.Name)
-                .Query.AddGroupBy(pedidos.Tipo_ped.Name)
+                .Query.AddGroupBy(.ColumnNames.Empresa_temp)
+                .Query.AddGroupBy(.ColumnNames.Obra_temp)
+                .Query.AddGroupBy(.ColumnNames.Cotacao_temp)
+                .Query.AddGroupBy(.ColumnNames.NumPedido_temp)
+                .Query.AddGroupBy(pedidos.ColumnNames.Tipo_ped)
                 ' Without this, no order is requested. Descending puts the highest order number
                 ' first.
                 If ordenarDesc Then
-                    .Query.AddOrderBy(.NumPedido_temp.Name, DAL.WhereParameter.Dir.DESC)
+                    .Query.AddOrderBy(.ColumnNames.NumPedido_temp, DAL.WhereParameter.Dir.DESC)
                 End If
                 .Query.Load()
             End With
@@ -95,22 +95,22 @@ Partial Public Class GerItensSimuladosConf
             Dim itenssimulconf As New ItensSimuladosConfServ
             Dim pedidos As New Pedidos
             With itenscot
-                .Query.AddResultColumn(.Empresa_ServTemp.Name)
-                .Query.AddResultColumn(.Obra_ServTemp.Name)
-                .Query.AddResultColumn(.Cotacao_ServTemp.Name)
-                .Query.AddResultColumn(.NumPedido_ServTemp.Name)
-                .Query.AddResultColumn(pedidos.Tipo_ped.Name)
-                .Query.AddResultExpression("MAX(" & pedidos.es.Name & "." & pedidos.CasaDecQtde_Ped.Name & ")", "CasaDecQtde")
-                .Query.AddResultExpression("MAX(" & pedidos.es.Name & "." & pedidos.CasaDecPreco_Ped.Name & ")", "CasaDecPreco")
-                .Joins.Add(pedidos.es.Name, DAL.JoinParameter.enumJoinType.Inner)
-                .Joins(pedidos.es.Name).Empresa_ServTemp.JoinColumn = pedidos.Empresa_ped.Name
-                .Joins(pedidos.es.Name).Obra_ServTemp.JoinColumn = pedidos.Obra_ped.Name
-                .Joins(pedidos.es.Name).NumPedido_ServTemp.JoinColumn = pedidos.Cod_ped.Name
-                .Joins.Add(itenssimulconf.es.Name, DAL.JoinParameter.enumJoinType.Inner)
-                .Joins(itenssimulconf.es.Name).Empresa_ServTemp.JoinColumn = itenssimulconf.Empresa_SimcServ.Name
-                .Joins(itenssimulconf.es.Name).Obra_ServTemp.JoinColumn = itenssimulconf.Obra_SimcServ.Name
-                .Joins(itenssimulconf.es.Name).Cotacao_ServTemp.JoinColumn = itenssimulconf.Cotacao_SimcServ.Name
-                .Joins(itenssimulconf.es.Name).Serv_ServTemp.JoinColumn = itenssimulconf.Serv_SimcServ.Name()
+                .Query.AddResultColumn(.ColumnNames.Empresa_ServTemp)
+                .Query.AddResultColumn(.ColumnNames.Obra_ServTemp)
+                .Query.AddResultColumn(.ColumnNames.Cotacao_ServTemp)
+                .Query.AddResultColumn(.ColumnNames.NumPedido_ServTemp)
+                .Query.AddResultColumn(pedidos.ColumnNames.Tipo_ped)
+                .Query.AddResultExpression("MAX(" & pedidos.QuerySource & "." & pedidos.ColumnNames.CasaDecQtde_Ped & ")", "CasaDecQtde")
+                .Query.AddResultExpression("MAX(" & pedidos.QuerySource & "." & pedidos.ColumnNames.CasaDecPreco_Ped & ")", "CasaDecPreco")
+                .Joins.Add(pedidos.QuerySource, DAL.JoinParameter.enumJoinType.Inner)
+                .Joins(pedidos.QuerySource).Empresa_ServTemp.JoinColumn = pedidos.ColumnNames.Empresa_ped
+                .Joins(pedidos.QuerySource).Obra_ServTemp.JoinColumn = pedidos.ColumnNames.Obra_ped
+                .Joins(pedidos.QuerySource).NumPedido_ServTemp.JoinColumn = pedidos.ColumnNames.Cod_ped
+                .Joins.Add(itenssimulconf.QuerySource, DAL.JoinParameter.enumJoinType.Inner)
+                .Joins(itenssimulconf.QuerySource).Empresa_ServTemp.JoinColumn = itenssimulconf.ColumnNames.Empresa_SimcServ
+                .Joins(itenssimulconf.QuerySource).Obra_ServTemp.JoinColumn = itenssimulconf.ColumnNames.Obra_SimcServ
+                .Joins(itenssimulconf.QuerySource).Cotacao_ServTemp.JoinColumn = itenssimulconf.ColumnNames.Cotacao_SimcServ
+                .Joins(itenssimulconf.QuerySource).Serv_ServTemp.JoinColumn = itenssimulconf.ColumnNames.Serv_SimcServ
                 .Where.Empresa_ServTemp.Value = Empresa
                 If Obra <> "" Then
                     .Where.Obra_ServTemp.Value = Obra
@@ -126,13 +126,13 @@ Partial Public Class GerItensSimuladosConf
                 pedidos.Where.Tipo_ped.Operator = DAL.WhereParameter.Operand.Equal
                 pedidos.Where.Tipo_ped.Value = 5
                 .Query.AddWhereParemeter(pedidos.Where.Tipo_ped)
-                .Query.AddGroupBy(.Empresa_ServTemp.Name)
-                .Query.AddGroupBy(.Obra_ServTemp.Name)
-                .Query.AddGroupBy(.Cotacao_ServTemp.Name)
-                .Query.AddGroupBy(.NumPedido_ServTemp.Name)
-                .Query.AddGroupBy(pedidos.Tipo_ped.Name)
+                .Query.AddGroupBy(.ColumnNames.Empresa_ServTemp)
+                .Query.AddGroupBy(.ColumnNames.Obra_ServTemp)
+                .Query.AddGroupBy(.ColumnNames.Cotacao_ServTemp)
+                .Query.AddGroupBy(.ColumnNames.NumPedido_ServTemp)
+                .Query.AddGroupBy(pedidos.ColumnNames.Tipo_ped)
                 If ordenarDesc Then
-                    .Query.AddOrderBy(.NumPedido_ServTemp.Name, DAL.WhereParameter.Dir.DESC)
+                    .Query.AddOrderBy(.ColumnNames.NumPedido_ServTemp, DAL.WhereParameter.Dir.DESC)
                 End If
                 .Query.Load()
             End With
@@ -162,26 +162,26 @@ Partial Public Class GerItensSimuladosConf
 
             With itsmconfC
 
-                .Query.AddResultColumn(.Empresa_Simc.Name)
-                .Query.AddResultColumn(.Obra_Simc.Name)
-                .Query.AddResultColumn(.Cotacao_simc.Name)
-                .Query.AddResultColumn(.NumSimu_Simc.Name)
-                .Query.AddResultColumn(.CodForn_Simc.Name)
-                .Query.AddResultColumn(.Condicao_Simc.Name)
-                .Query.AddResultColumn(.CodIns_Simc.Name)
+                .Query.AddResultColumn(.ColumnNames.Empresa_Simc)
+                .Query.AddResultColumn(.ColumnNames.Obra_Simc)
+                .Query.AddResultColumn(.ColumnNames.Cotacao_simc)
+                .Query.AddResultColumn(.ColumnNames.NumSimu_Simc)
+                .Query.AddResultColumn(.ColumnNames.CodForn_Simc)
+                .Query.AddResultColumn(.ColumnNames.Condicao_Simc)
+                .Query.AddResultColumn(.ColumnNames.CodIns_Simc)
                 ' Order number, order item and quantities come from the joined quotation-item
                 ' table. The rest come from the simulated item.
-                .Query.AddResultColumn(ItenCot.NumPedido_temp.Name)
-                .Query.AddResultColumn(ItenCot.ItemPed_Temp.Name)
-                .Query.AddResultColumn(.QtdeSimu_Simc.Name)
-                .Query.AddResultColumn(ItenCot.Qtde_temp.Name)
-                .Query.AddResultColumn(ItenCot.QtdeCot_temp.Name)
+                .Query.AddResultColumn(ItenCot.ColumnNames.NumPedido_temp)
+                .Query.AddResultColumn(ItenCot.ColumnNames.ItemPed_Temp)
+                .Query.AddResultColumn(.ColumnNames.QtdeSimu_Simc)
+                .Query.AddResultColumn(ItenCot.ColumnNames.Qtde_temp)
+                .Query.AddResultColumn(ItenCot.ColumnNames.QtdeCot_temp)
 
-                .Joins.Add(ItenCot.es.Name, DAL.JoinParameter.enumJoinType.Inner)
-                .Joins(ItenCot.es.Name).Empresa_Simc.JoinColumn = ItenCot.Empresa_temp.Name
-                .Joins(ItenCot.es.Name).Obra_Simc.JoinColumn = ItenCot.Obra_temp.Name
-                .Joins(ItenCot.es.Name).Cotacao_simc.JoinColumn = ItenCot.Cotacao_temp.Name
-                .Joins(ItenCot.es.Name).CodIns_Simc.JoinColumn = ItenCot.Insumo_temp.Name
+                .Joins.Add(ItenCot.QuerySource, DAL.JoinParameter.enumJoinType.Inner)
+                .Joins(ItenCot.QuerySource).Empresa_Simc.JoinColumn = ItenCot.ColumnNames.Empresa_temp
+                .Joins(ItenCot.QuerySource).Obra_Simc.JoinColumn = ItenCot.ColumnNames.Obra_temp
+                .Joins(ItenCot.QuerySource).Cotacao_simc.JoinColumn = ItenCot.ColumnNames.Cotacao_temp
+                .Joins(ItenCot.QuerySource).CodIns_Simc.JoinColumn = ItenCot.ColumnNames.Insumo_temp
 
                 .Where.Empresa_Simc.Value = CodEmpresa
                 ' An empty site code searches every site of the company.
@@ -201,18 +201,18 @@ Partial Public Class GerItensSimuladosConf
 
                 ' Every selected column is grouped and none is aggregated, so the grouping only
                 ' collapses identical rows produced by the join.
-                .Query.AddGroupBy(.Empresa_Simc.Name)
-                .Query.AddGroupBy(.Obra_Simc.Name)
-                .Query.AddGroupBy(.Cotacao_simc.Name)
-                .Query.AddGroupBy(.NumSimu_Simc.Name)
-                .Query.AddGroupBy(.CodForn_Simc.Name)
-                .Query.AddGroupBy(.Condicao_Simc.Name)
-                .Query.AddGroupBy(.CodIns_Simc.Name)
-                .Query.AddGroupBy(ItenCot.NumPedido_temp.Name)
-                .Query.AddGroupBy(ItenCot.ItemPed_Temp.Name)
-                .Query.AddGroupBy(.QtdeSimu_Simc.Name)
-                .Query.AddGroupBy(ItenCot.Qtde_temp.Name)
-                .Query.AddGroupBy(ItenCot.QtdeCot_temp.Name)
+                .Query.AddGroupBy(.ColumnNames.Empresa_Simc)
+                .Query.AddGroupBy(.ColumnNames.Obra_Simc)
+                .Query.AddGroupBy(.ColumnNames.Cotacao_simc)
+                .Query.AddGroupBy(.ColumnNames.NumSimu_Simc)
+                .Query.AddGroupBy(.ColumnNames.CodForn_Simc)
+                .Query.AddGroupBy(.ColumnNames.Condicao_Simc)
+                .Query.AddGroupBy(.ColumnNames.CodIns_Simc)
+                .Query.AddGroupBy(ItenCot.ColumnNames.NumPedido_temp)
+                .Query.AddGroupBy(ItenCot.ColumnNames.ItemPed_Temp)
+                .Query.AddGroupBy(.ColumnNames.QtdeSimu_Simc)
+                .Query.AddGroupBy(ItenCot.ColumnNames.Qtde_temp)
+                .Query.AddGroupBy(ItenCot.ColumnNames.QtdeCot_temp)
                 .Query.Load()
 
             End With
@@ -244,23 +244,23 @@ Partial Public Class GerItensSimuladosConf
 
             With itsmconfC
 
-                .Query.AddResultColumn(.Empresa_SimcServ.Name)
-                .Query.AddResultColumn(.Obra_SimcServ.Name)
-                .Query.AddResultColumn(.Cotacao_SimcServ.Name)
-                .Query.AddResultColumn(.NumSimu_SimcServ.Name)
-                .Query.AddResultColumn(.CodForn_SimcServ.Name)
-                .Query.AddResultColumn(.Serv_SimcServ.Name)
-                .Query.AddResultColumn(ItenCot.NumPedido_ServTemp.Name)
-                .Query.AddResultColumn(ItenCot.ItemPed_ServTemp.Name)
-                .Query.AddResultColumn(.QtdeSimu_SimcServ.Name)
-                .Query.AddResultColumn(ItenCot.Qtde_ServTemp.Name)
-                .Query.AddResultColumn(ItenCot.QtdeCot_ServTemp.Name)
+                .Query.AddResultColumn(.ColumnNames.Empresa_SimcServ)
+                .Query.AddResultColumn(.ColumnNames.Obra_SimcServ)
+                .Query.AddResultColumn(.ColumnNames.Cotacao_SimcServ)
+                .Query.AddResultColumn(.ColumnNames.NumSimu_SimcServ)
+                .Query.AddResultColumn(.ColumnNames.CodForn_SimcServ)
+                .Query.AddResultColumn(.ColumnNames.Serv_SimcServ)
+                .Query.AddResultColumn(ItenCot.ColumnNames.NumPedido_ServTemp)
+                .Query.AddResultColumn(ItenCot.ColumnNames.ItemPed_ServTemp)
+                .Query.AddResultColumn(.ColumnNames.QtdeSimu_SimcServ)
+                .Query.AddResultColumn(ItenCot.ColumnNames.Qtde_ServTemp)
+                .Query.AddResultColumn(ItenCot.ColumnNames.QtdeCot_ServTemp)
 
-                .Joins.Add(ItenCot.es.Name, DAL.JoinParameter.enumJoinType.Inner)
-                .Joins(ItenCot.es.Name).Empresa_SimcServ.JoinColumn = ItenCot.Empresa_ServTemp.Name
-                .Joins(ItenCot.es.Name).Obra_SimcServ.JoinColumn = ItenCot.Obra_ServTemp.Name
-                .Joins(ItenCot.es.Name).Cotacao_SimcServ.JoinColumn = ItenCot.Cotacao_ServTemp.Name
-                .Joins(ItenCot.es.Name).Serv_SimcServ.JoinColumn = ItenCot.Serv_ServTemp.Name()
+                .Joins.Add(ItenCot.QuerySource, DAL.JoinParameter.enumJoinType.Inner)
+                .Joins(ItenCot.QuerySource).Empresa_SimcServ.JoinColumn = ItenCot.ColumnNames.Empresa_ServTemp
+                .Joins(ItenCot.QuerySource).Obra_SimcServ.JoinColumn = ItenCot.ColumnNames.Obra_ServTemp
+                .Joins(ItenCot.QuerySource).Cotacao_SimcServ.JoinColumn = ItenCot.ColumnNames.Cotacao_ServTemp
+                .Joins(ItenCot.QuerySource).Serv_SimcServ.JoinColumn = ItenCot.ColumnNames.Serv_ServTemp
 
                 .Where.Empresa_SimcServ.Value = CodEmpresa
                 If CodObra <> "" Then
@@ -275,17 +275,17 @@ Partial Public Class GerItensSimuladosConf
                     .Query.AddWhereParemeter(ItenCot.Where.NumPedido_ServTemp)
                 End If
 
-                .Query.AddGroupBy(.Empresa_SimcServ.Name)
-                .Query.AddGroupBy(.Obra_SimcServ.Name)
-                .Query.AddGroupBy(.Cotacao_SimcServ.Name)
-                .Query.AddGroupBy(.NumSimu_SimcServ.Name)
-                .Query.AddGroupBy(.CodForn_SimcServ.Name)
-                .Query.AddGroupBy(.Serv_SimcServ.Name())
-                .Query.AddGroupBy(ItenCot.NumPedido_ServTemp.Name)
-                .Query.AddGroupBy(ItenCot.ItemPed_ServTemp.Name)
-                .Query.AddGroupBy(.QtdeSimu_SimcServ.Name)
-                .Query.AddGroupBy(ItenCot.Qtde_ServTemp.Name)
-                .Query.AddGroupBy(ItenCot.QtdeCot_ServTemp.Name)
+                .Query.AddGroupBy(.ColumnNames.Empresa_SimcServ)
+                .Query.AddGroupBy(.ColumnNames.Obra_SimcServ)
+                .Query.AddGroupBy(.ColumnNames.Cotacao_SimcServ)
+                .Query.AddGroupBy(.ColumnNames.NumSimu_SimcServ)
+                .Query.AddGroupBy(.ColumnNames.CodForn_SimcServ)
+                .Query.AddGroupBy(.ColumnNames.Serv_SimcServ)
+                .Query.AddGroupBy(ItenCot.ColumnNames.NumPedido_ServTemp)
+                .Query.AddGroupBy(ItenCot.ColumnNames.ItemPed_ServTemp)
+                .Query.AddGroupBy(.ColumnNames.QtdeSimu_SimcServ)
+                .Query.AddGroupBy(ItenCot.ColumnNames.Qtde_ServTemp)
+                .Query.AddGroupBy(ItenCot.ColumnNames.QtdeCot_ServTemp)
                 .Query.Load()
 
             End With
@@ -319,18 +319,18 @@ Partial Public Class GerItensSimuladosConf
 
             With itsmConf
 
-                ' The alias must stay equal to itensCot.QtdeCot_temp.Name, because the total is
+                ' The alias must stay equal to itensCot.ColumnNames.QtdeCot_temp, because the total is
                 ' read back under that name below. With no GROUP BY, the query sums every matching
                 ' row into a single value. For example, approved rows with quoted quantities 10
                 ' and 2.5 give 12.5.
-                .Query.AddResultColumn("SUM(" & itensCot.es.Name & "." & itensCot.QtdeCot_temp.Name & ")", "QtdeCot_temp")
+                .Query.AddResultColumn("SUM(" & itensCot.QuerySource & "." & itensCot.ColumnNames.QtdeCot_temp & ")", "QtdeCot_temp")
 
-                .Joins.Add(itensCot.es.Name, DAL.JoinParameter.enumJoinType.Inner)
+                .Joins.Add(itensCot.QuerySource, DAL.JoinParameter.enumJoinType.Inner)
 
-                .Joins(itensCot.es.Name).Empresa_Simc.JoinColumn = itensCot.Empresa_temp.Name
-                .Joins(itensCot.es.Name).Obra_Simc.JoinColumn = itensCot.Obra_temp.Name
-                .Joins(itensCot.es.Name).Cotacao_simc.JoinColumn = itensCot.Cotacao_temp.Name
-                .Joins(itensCot.es.Name).CodIns_Simc.JoinColumn = itensCot.Insumo_temp.Name
+                .Joins(itensCot.QuerySource).Empresa_Simc.JoinColumn = itensCot.ColumnNames.Empresa_temp
+                .Joins(itensCot.QuerySource).Obra_Simc.JoinColumn = itensCot.ColumnNames.Obra_temp
+                .Joins(itensCot.QuerySource).Cotacao_simc.JoinColumn = itensCot.ColumnNames.Cotacao_temp
+                .Joins(itensCot.QuerySource).CodIns_Simc.JoinColumn = itensCot.ColumnNames.Insumo_temp
 
                 .Where.Empresa_Simc.Value = codEmpresa
                 If codObra <> "" Then
@@ -346,7 +346,7 @@ Partial Public Class GerItensSimuladosConf
             End With
             ' Returns 0 when the query yields no row.
             If itsmConf.RowCount > 0 Then
-                Return CDbl(itsmConf.GetColumn(itensCot.QtdeCot_temp.Name))
+                Return CDbl(itsmConf.GetColumn(itensCot.ColumnNames.QtdeCot_temp))
             Else
                 Return 0
             End If

@@ -126,6 +126,87 @@ Partial Public Class GerItensSimuladosConf
         End Try
     End Function
 
+    ''' <summary>
+    ''' Builds the items of one new order from the approved simulated items of an order
+    ''' (ItensDeConfirmacao). Each order item takes its share of the simulated quantity of its
+    ''' material, in proportion to its quoted quantity among the supplier's order items in
+    ''' listaItensCompra, rounded to casaDecQtde places; QtdeCot_temp keeps the quoted quantity. An
+    ''' item whose share comes to zero goes to listaItensComQtdeZerada and is left out.
+    ''' </summary>
+    Public Function MontarListaItemCompraParaSerInserido(ItensDeConfirmacao As ItensSimuladosConf, listaItensCompra As List(Of ItensCot_tempInfo), listaItensComQtdeZerada As List(Of ItensCot_tempInfo), casaDecQtde As Integer) As List(Of ItensCot_tempInfo)
+        Try
+            Dim repListaItens As New List(Of ItensCot_tempInfo)
+            Dim gerItensPedidos As New GerItensPedidos
+            Dim repItensCompra As ItensCot_temp
+            Dim qtdeCotMaterial As Double
+            Dim qtdeItem As Double
+
+            While Not ItensDeConfirmacao.DefaultView.EOF
+                repItensCompra = gerItensPedidos.ConsultarItemPedidoPorChave(CInt(ItensDeConfirmacao.GetColumn("Empresa_Simc")), CStr(ItensDeConfirmacao.GetColumn("CodIns_Simc")),
+                                                                             CInt(ItensDeConfirmacao.GetColumn("ItemPed_Temp")), CInt(ItensDeConfirmacao.GetColumn("NumPedido_temp")),
+                                                                             CStr(ItensDeConfirmacao.GetColumn("Obra_Simc")))
+                If repItensCompra.RowCount > 0 Then
+                    qtdeCotMaterial = listaItensCompra.Where(Function(x) x.Empresa_temp = repItensCompra.Empresa_temp AndAlso x.Obra_temp = repItensCompra.Obra_temp AndAlso
+                                                                 x.Insumo_temp = repItensCompra.Insumo_temp).Sum(Function(x) x.QtdeCot_temp)
+                    qtdeItem = 0
+                    If qtdeCotMaterial > 0 Then
+                        qtdeItem = Math.Round(CDbl(ItensDeConfirmacao.GetColumn("QtdeSimu_Simc")) * repItensCompra.QtdeCot_temp / qtdeCotMaterial, casaDecQtde)
+                    End If
+                    repItensCompra.Qtde_temp = qtdeItem
+
+                    If qtdeItem > 0 Then
+                        repListaItens.Add(repItensCompra.GetInfoData)
+                    Else
+                        listaItensComQtdeZerada.Add(repItensCompra.GetInfoData)
+                    End If
+                End If
+                ItensDeConfirmacao.MoveNext()
+            End While
+
+            Return repListaItens
+        Catch ex As Exception
+            Throw
+        End Try
+    End Function
+
+    ''' <summary>
+    ''' Service version of MontarListaItemCompraParaSerInserido.
+    ''' </summary>
+    Public Function MontarListaItemCompraDeServicoParaSerInserido(ItensDeConfirmacao As ItensSimuladosConfServ, listaItensCompra As List(Of ItensCotServ_tempInfo), listaItensComQtdeZerada As List(Of ItensCotServ_tempInfo), casaDecQtde As Integer) As List(Of ItensCotServ_tempInfo)
+        Try
+            Dim repListaItens As New List(Of ItensCotServ_tempInfo)
+            Dim gerItensPedidos As New GerItensPedidos
+            Dim repItensCompra As ItensCotServ_temp
+            Dim qtdeCotServico As Double
+            Dim qtdeItem As Double
+
+            While Not ItensDeConfirmacao.DefaultView.EOF
+                repItensCompra = gerItensPedidos.ConsultarItemPedidoPorChave(CInt(ItensDeConfirmacao.GetColumn("Empresa_SimcServ")), CStr(ItensDeConfirmacao.GetColumn("Serv_SimcServ")),
+                                                                             CInt(ItensDeConfirmacao.GetColumn("NumPedido_ServTemp")), CStr(ItensDeConfirmacao.GetColumn("Obra_SimcServ")))
+                If repItensCompra.RowCount > 0 Then
+                    qtdeCotServico = listaItensCompra.Where(Function(x) x.Empresa_ServTemp = repItensCompra.Empresa_ServTemp AndAlso x.Obra_ServTemp = repItensCompra.Obra_ServTemp AndAlso
+                                                                x.Serv_ServTemp = repItensCompra.Serv_ServTemp).Sum(Function(x) x.QtdeCot_ServTemp)
+                    qtdeItem = 0
+                    If qtdeCotServico > 0 Then
+                        qtdeItem = Math.Round(CDbl(ItensDeConfirmacao.GetColumn("QtdeSimu_SimcServ")) * repItensCompra.QtdeCot_ServTemp / qtdeCotServico, casaDecQtde)
+                    End If
+                    repItensCompra.Qtde_ServTemp = qtdeItem
+
+                    If qtdeItem > 0 Then
+                        repListaItens.Add(repItensCompra.GetInfoData)
+                    Else
+                        listaItensComQtdeZerada.Add(repItensCompra.GetInfoData)
+                    End If
+                End If
+                ItensDeConfirmacao.MoveNext()
+            End While
+
+            Return repListaItens
+        Catch ex As Exception
+            Throw
+        End Try
+    End Function
+
     Public Function MontarListaDeSiItemCompraParaSerInserido(repSiPEd As ItemPedSI, QuantidadeOrigItemPed As Double, QuantidadeItemCompraRetorno As Double, ItemPedNovo As Integer) As List(Of ItemPedSIInfo)
         Try
             Dim ListaItem As New List(Of ItemPedSIInfo)

@@ -44,6 +44,46 @@ Public Class GerMedicao
         Return objItens
     End Function
 
+    ''' <summary>
+    ''' The measured inputs of the measurement whose total (Total_Item) is above the balance of their
+    ''' contract item (ItensContrato.SaldoMedicao_Itens). The last argument does not filter.
+    ''' </summary>
+    Public Function ConsultarItensMedicaoComValorExcedente(ByVal empresa As Short, ByVal contrato As Integer, ByVal medicao As Integer, ByVal opcao As Boolean) As ItensMedicao
+        Dim objItens As New ItensMedicao
+        Dim parametros As New System.Collections.Specialized.ListDictionary
+        Dim strSQL As New System.Text.StringBuilder
+        With parametros
+            .Add(ItensMedicao.Parameters.Empresa_Item, empresa)
+            .Add(ItensMedicao.Parameters.Contrato_Item, contrato)
+            .Add(ItensMedicao.Parameters.CodMed_Item, medicao)
+        End With
+        With strSQL
+            .Append("SELECT ItensMedicao.* FROM ItensMedicao INNER JOIN ItensContrato ")
+            .Append("ON Empresa_itens = Empresa_Item AND Contrato_itens = Contrato_Item AND Item_itens = ItensCont_Item ")
+            .AppendFormat("WHERE Empresa_Item = {0} AND Contrato_Item = {1} ", ItensMedicao.Parameters.Empresa_Item.Name, ItensMedicao.Parameters.Contrato_Item.Name)
+            .AppendFormat("AND CodMed_Item = {0} AND Total_Item > SaldoMedicao_Itens", ItensMedicao.Parameters.CodMed_Item.Name)
+        End With
+        objItens.LoadFromSql(strSQL.ToString, parametros)
+        Return objItens
+    End Function
+
+    ''' <summary>
+    ''' The advance links (AdContSiMed) of one measured input of the contract item in the measurement.
+    ''' </summary>
+    Public Function ConsultarSiAdiantamentoMedicaoPorItemMedicao(ByVal empresa As Short, ByVal contrato As Integer, ByVal medicao As Integer,
+                                                                 ByVal insumo As String, ByVal itemContrato As Short) As AdContSiMed
+        Dim objAdContSiMed As New AdContSiMed
+        With objAdContSiMed.Where
+            .Empresa_AdSiMed.Value = empresa
+            .Contrato_AdSiMed.Value = contrato
+            .CodMed_AdSiMed.Value = medicao
+            .InsMed__AdSiMed.Value = insumo
+            .ItemContrato_AdSiMed.Value = itemContrato
+        End With
+        objAdContSiMed.Query.Load("AND")
+        Return objAdContSiMed
+    End Function
+
     Public Sub ExcluirVincAdiantMedicaoPorChave(ByVal empresa As Short, ByVal contrato As Integer, ByVal numAdiant As Integer, ByVal medicao As Integer)
         Dim objVinc As New VincAdiantMedicao
         objVinc.Delete(medicao, contrato, empresa, numAdiant)
@@ -53,6 +93,60 @@ Public Class GerMedicao
         Dim objParc As New ParcProcMedicao
         objParc.Insert(parcela)
     End Sub
+
+    ''' <summary>
+    ''' When the general setting WPermitirExcedentePorItemMedicao allows it, writes on each advance
+    ''' link of the measured inputs above their contract item balance the part of its value that the
+    ''' input's total no longer covers (links in NumAdiantVinc_AdSiMed order), and returns the sum of
+    ''' those parts; 0 otherwise.
+    ''' </summary>
+    Public Function GravarExcedenteItensMedicao(ByVal codigoEmpresa As Integer, ByVal numeroContrato As Integer, ByVal codigoMedicao As Integer) As Double
+        Dim itensMedicao As ItensMedicao
+        Dim adContSiMedicao As AdContSiMed
+        Dim valorAExcederAdiantamento As Double
+        Dim valorDisponivelItem As Double
+        Dim valorTotalItensExcedido As Double = 0
+
+        Using geConfigUAU As New GerConfiguracoesUAU
+            Dim configGerais As ConfigGerais = geConfigUAU.ConsultarConfigGeraisPorChave("ConfGeral", "WPermitirExcedentePorItemMedicao")
+            If configGerais.RowCount = 0 OrElse configGerais.Valor_cfg = "Nao" Then
+                Return valorTotalItensExcedido
+            End If
+        End Using
+
+        itensMedicao = ConsultarItensMedicaoComValorExcedente(codigoEmpresa, numeroContrato, codigoMedicao, False)
+        If itensMedicao.RowCount = 0 Then
+            Return valorTotalItensExcedido
+        End If
+
+        Do Until itensMedicao.DefaultView.EOF()
+            valorDisponivelItem = itensMedicao.Total_Item
+
+            adContSiMedicao = ConsultarSiAdiantamentoMedicaoPorItemMedicao(codigoEmpresa, numeroContrato, codigoMedicao, itensMedicao.Ins_Item, itensMedicao.ItensCont_Item)
+            adContSiMedicao.DefaultView.Sort = "NumAdiantVinc_AdSiMed"
+
+            Do Until adContSiMedicao.DefaultView.EOF()
+                If adContSiMedicao.Valor_AdSiMed > valorDisponivelItem Then
+                    valorAExcederAdiantamento = adContSiMedicao.Valor_AdSiMed - valorDisponivelItem
+                    valorDisponivelItem = 0
+                Else
+                    valorAExcederAdiantamento = 0
+                    valorDisponivelItem = valorDisponivelItem - adContSiMedicao.Valor_AdSiMed
+                End If
+
+                valorTotalItensExcedido = valorTotalItensExcedido + valorAExcederAdiantamento
+
+                adContSiMedicao.ValorExcedente_AdSiMed = Math.Round(valorAExcederAdiantamento, 2, MidpointRounding.AwayFromZero)
+                adContSiMedicao.Alter(adContSiMedicao.GetInfoData)
+
+                adContSiMedicao.MoveNext()
+            Loop
+
+            itensMedicao.MoveNext()
+        Loop
+
+        Return valorTotalItensExcedido
+    End Function
 
     ''' <summary>
     ''' Fills the department and role of the user from UsrLot: the first department of the user

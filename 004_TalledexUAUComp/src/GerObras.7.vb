@@ -34,6 +34,7 @@ Partial Public Class GerObras
                 'Enviar Para O Webhook
                 Belterio_Desenvolvimento_Webhook_Insert_Obra.ServicesClientCore = FabricaServicos.CriarInstanciaObjeto(Of Interfaces.Infra.Webhook.IWebhookServicesClientCore)
                 Belterio_Desenvolvimento_Webhook_Insert_Obra.LinhaObra = MetodosGerais.RetornaDataTable(oObras.DefaultView, "obra")
+                Belterio_Desenvolvimento_Webhook_Insert_Obra.Evento = "insert_obra"
 
                 'Configurando Thread Separada Para Executar As Chamadas De APis
                 Task.Factory.StartNew(AddressOf Belterio_Desenvolvimento_Webhook_Insert_Obra.ComecarInvocarBelterioDesenvolvimentoWebhook)
@@ -68,6 +69,7 @@ Partial Public Class GerObras
                 'Enviar Para O Webhook
                 Belterio_Desenvolvimento_Webhook_Update_Obra.ServicesClientCore = FabricaServicos.CriarInstanciaObjeto(Of Interfaces.Infra.Webhook.IWebhookServicesClientCore)
                 Belterio_Desenvolvimento_Webhook_Update_Obra.LinhaObra = MetodosGerais.RetornaDataTable(oObras.DefaultView, "obra")
+                Belterio_Desenvolvimento_Webhook_Update_Obra.Evento = "update_obra"
 
                 'Configurando Thread Separada Para Executar As Chamadas De APis
                 Task.Factory.StartNew(AddressOf Belterio_Desenvolvimento_Webhook_Update_Obra.ComecarInvocarBelterioDesenvolvimentoWebhook)

@@ -41,6 +41,36 @@ Public Class GerPlanejamento
     End Function
 
     ''' <summary>
+    ''' The planned inputs (CompIns keys: Empresa_cins, Obra_cins, Prod_cins, Contrato_cins, Item_cins,
+    ''' Comp_cins, Ins_cins, Mes_cins) that the SI items of the payment process draw on, once each.
+    ''' The fourth argument (0 from every caller) does not filter.
+    ''' </summary>
+    Public Function EncontraDadosVwDesembolsoProcesso(ByVal empresa As Integer, ByVal obra As String, ByVal processo As Integer, ByVal tipo As Integer) As UAUADODB.Recordset
+        Dim oCompIns As New Repositorio.CompIns
+        Dim parametros As New System.Collections.Specialized.ListDictionary
+        Dim strSQL As New System.Text.StringBuilder
+        Try
+            With parametros
+                .Add(Repositorio.ItemProcSI.Parameters.Empresa_itsi, empresa)
+                .Add(Repositorio.ItemProcSI.Parameters.Obra_itsi, obra)
+                .Add(Repositorio.ItemProcSI.Parameters.NumProc_itsi, processo)
+            End With
+            With strSQL
+                .Append("SELECT DISTINCT Empresa_cins, Obra_cins, Prod_cins, Contrato_cins, Item_cins, Comp_cins, Ins_cins, Mes_cins ")
+                .Append("FROM ItemProcSI INNER JOIN CompIns ")
+                .Append("ON Empresa_cins = Empresa_itsi AND Obra_cins = Obra_itsi AND Prod_cins = Prod_itsi AND Contrato_cins = Contrato_itsi ")
+                .Append("AND Item_cins = Item_itsi AND Comp_cins = Comp_itsi AND Ins_cins = InsumoPL_itsi AND Mes_cins = PLMes_itsi ")
+                .AppendFormat("WHERE Empresa_itsi = {0} AND Obra_itsi = {1} ", Repositorio.ItemProcSI.Parameters.Empresa_itsi.Name, Repositorio.ItemProcSI.Parameters.Obra_itsi.Name)
+                .AppendFormat("AND NumProc_itsi = {0} ", Repositorio.ItemProcSI.Parameters.NumProc_itsi.Name)
+                .Append("ORDER BY Mes_cins")
+            End With
+            Return oCompIns.LoadSqlRecordset(strSQL.ToString, parametros)
+        Catch ex As Exception
+            Throw
+        End Try
+    End Function
+
+    ''' <summary>
     ''' CompIns rows of the work for the month compared by operadorMes. A product or contract of 0
     ''' and an empty item, service or input are not filtered. With somentePreco (somenteCoeficiente)
     ''' only rows with a price (coefficient) above zero count. The rows come nearest month first:
@@ -73,6 +103,294 @@ Public Class GerPlanejamento
             oCompIns.Query.AddOrderBy(Repositorio.CompIns.ColumnNames.Mes_cins, DirecaoMaisProxima(operadorMes))
             oCompIns.Query.Load("AND")
             Return oCompIns
+        Catch ex As Exception
+            Throw
+        End Try
+    End Function
+
+    ''' <summary>
+    ''' The pending SI rows (SiPend) of the work, nearest month first. A contract or product of -9 and
+    ''' an empty item, service, input or month are not filtered; the month is compared by operadorMes.
+    ''' g1g2 1 or 2 keeps the inputs of that kind (Insumos.G1G2_ins), 3 keeps all. The other
+    ''' arguments are taken in the callers' order and do not filter.
+    ''' </summary>
+    Public Function ConsultarSiPend(ByVal empresa As Integer, ByVal obra As String, ByVal contrato As Integer, ByVal produto As Integer,
+                                    ByVal item As String, ByVal mes As String, ByVal servico As String, ByVal insumo As String,
+                                    ByVal tipoUtilizacao As Byte, ByVal tipoValor As String, ByVal g1g2 As Byte, ByVal tipoConsulta As Integer,
+                                    ByVal opcao1 As Boolean, ByVal opcao2 As Boolean,
+                                    Optional ByVal operadorMes As WhereParameter.Operand = WhereParameter.Operand.Equal,
+                                    Optional ByVal texto1 As String = "", Optional ByVal numero1 As Integer = 0,
+                                    Optional ByVal opcao3 As Boolean = False, Optional ByVal texto2 As String = "") As UAUADODB.Recordset
+        Dim oSiPend As New Repositorio.SiPend
+        Dim parametros As New System.Collections.Specialized.ListDictionary
+        Dim strSQL As New System.Text.StringBuilder
+        Try
+            parametros.Add(Repositorio.SiPend.Parameters.Empresa_si, empresa)
+            parametros.Add(Repositorio.SiPend.Parameters.Obra_si, obra)
+            With strSQL
+                .Append("SELECT SiPend.* FROM SiPend ")
+                .AppendFormat("WHERE Empresa_si = {0} AND Obra_si = {1} ", Repositorio.SiPend.Parameters.Empresa_si.Name, Repositorio.SiPend.Parameters.Obra_si.Name)
+                If contrato <> -9 Then
+                    parametros.Add(Repositorio.SiPend.Parameters.Contrato_si, contrato)
+                    .AppendFormat("AND Contrato_si = {0} ", Repositorio.SiPend.Parameters.Contrato_si.Name)
+                End If
+                If produto <> -9 Then
+                    parametros.Add(Repositorio.SiPend.Parameters.Prod_si, produto)
+                    .AppendFormat("AND Prod_si = {0} ", Repositorio.SiPend.Parameters.Prod_si.Name)
+                End If
+                If If(item, "") <> "" Then
+                    parametros.Add(Repositorio.SiPend.Parameters.Item_si, item)
+                    .AppendFormat("AND Item_si = {0} ", Repositorio.SiPend.Parameters.Item_si.Name)
+                End If
+                If If(servico, "") <> "" Then
+                    parametros.Add(Repositorio.SiPend.Parameters.Comp_si, servico)
+                    .AppendFormat("AND Comp_si = {0} ", Repositorio.SiPend.Parameters.Comp_si.Name)
+                End If
+                If If(insumo, "") <> "" Then
+                    parametros.Add(Repositorio.SiPend.Parameters.Ins_si, insumo)
+                    .AppendFormat("AND Ins_si = {0} ", Repositorio.SiPend.Parameters.Ins_si.Name)
+                End If
+                If Trim(If(mes, "")) <> "" Then
+                    parametros.Add(Repositorio.SiPend.Parameters.PlMes_si, CDate(mes))
+                    .AppendFormat("AND PlMes_si {0} {1} ", OperadorSql(operadorMes), Repositorio.SiPend.Parameters.PlMes_si.Name)
+                End If
+                If g1g2 = 1 OrElse g1g2 = 2 Then
+                    Dim prmG1G2 As UAUADODB.Parameter = UAUADODBUtil.CriaADODBAParameter("@G1G2_ins", SqlDbType.TinyInt, 0)
+                    parametros.Add(prmG1G2, g1g2)
+                    .Append("AND EXISTS(SELECT NULL FROM Insumos WHERE Empresa_ins = Empresa_si AND Obra_ins = Obra_si AND Cod_ins = Ins_si ")
+                    .AppendFormat("AND G1G2_ins = {0}) ", prmG1G2.Name)
+                End If
+                .Append("ORDER BY PlMes_si")
+            End With
+            Return oSiPend.LoadSqlRecordset(strSQL.ToString, parametros)
+        Catch ex As Exception
+            Throw
+        End Try
+    End Function
+
+    ''' <summary>
+    ''' The pending SI of the work in the month as ConsultarSiPendComDescricaoItem reads it (campos is
+    ''' the select list), searched by the code (Comp_si, Ins_si) or the description (PlanTotal.Descr_plt,
+    ''' Insumos.Descr_ins) of the service and the input: each text that is not empty must occur in
+    ''' its column. g1g2 1 or 2 keeps the inputs of that kind. The last argument does not filter.
+    ''' </summary>
+    Public Function ConsultarSiPend(ByVal empresa As Integer, ByVal obra As String, ByVal mes As Date, ByVal servicoCodigo As String,
+                                    ByVal servicoDescricao As String, ByVal insumoCodigo As String, ByVal insumoDescricao As String,
+                                    ByVal g1g2 As Byte, ByVal campos As String, ByVal numero1 As Integer) As UAUADODB.Recordset
+        Dim oSiPend As New Repositorio.SiPend
+        Dim parametros As New System.Collections.Specialized.ListDictionary
+        Dim strSQL As New System.Text.StringBuilder
+        Try
+            Dim meses As String = "'" & mes.ToString("MM/dd/yyyy", Globalization.CultureInfo.InvariantCulture) & "'"
+            strSQL.Append(MontarConsultaSiPendComDescricao(empresa, obra, campos, meses, "=", "", g1g2, "", False, parametros))
+            Dim filtros As String(,) = {{"Comp_si", servicoCodigo}, {"PlanTotal.Descr_plt", servicoDescricao}, {"Ins_si", insumoCodigo}, {"Insumos.Descr_ins", insumoDescricao}}
+            For i As Integer = 0 To filtros.GetUpperBound(0)
+                If If(filtros(i, 1), "") = "" Then Continue For
+                Dim prmFiltro As UAUADODB.Parameter = UAUADODBUtil.CriaADODBAParameter("@Filtro" & i, SqlDbType.VarChar, 255)
+                parametros.Add(prmFiltro, "%" & filtros(i, 1).Trim() & "%")
+                strSQL.AppendFormat("AND {0} LIKE {1} ", filtros(i, 0), prmFiltro.Name)
+            Next
+            strSQL.Append(MontarGroupBy(campos))
+            Return oSiPend.LoadSqlRecordset(strSQL.ToString, parametros)
+        Catch ex As Exception
+            Throw
+        End Try
+    End Function
+
+    ''' <summary>
+    ''' The pending SI of the planned input for the month compared by operadorMes: the quantity
+    ''' (Qdade_si) for an input of kind 1, the value (Qdade_si * Preco_si) otherwise; 0 when there is
+    ''' none. tipoValor and the optional arguments but operadorMes are taken in the callers' order
+    ''' and do not change the sum.
+    ''' </summary>
+    Public Function ConsultarValSiPendPorInsumo(ByVal empresa As Integer, ByVal obra As String, ByVal mes As String, ByVal servico As String,
+                                                ByVal insumo As String, ByVal item As String, ByVal contrato As Integer, ByVal produto As Integer,
+                                                ByVal g1g2 As Byte, ByVal tipoValor As String, Optional ByVal numero1 As Integer = 0,
+                                                Optional ByVal operadorMes As WhereParameter.Operand = WhereParameter.Operand.Equal,
+                                                Optional ByVal numero2 As Integer = 0, Optional ByVal opcao1 As Boolean = False) As Double
+        Dim oSiPend As New Repositorio.SiPend
+        Dim parametros As New System.Collections.Specialized.ListDictionary
+        Dim strSQL As New System.Text.StringBuilder
+        Try
+            With parametros
+                .Add(Repositorio.SiPend.Parameters.Empresa_si, empresa)
+                .Add(Repositorio.SiPend.Parameters.Obra_si, obra)
+                .Add(Repositorio.SiPend.Parameters.Prod_si, produto)
+                .Add(Repositorio.SiPend.Parameters.Contrato_si, contrato)
+                .Add(Repositorio.SiPend.Parameters.Item_si, item)
+                .Add(Repositorio.SiPend.Parameters.Comp_si, servico)
+                .Add(Repositorio.SiPend.Parameters.Ins_si, insumo)
+                .Add(Repositorio.SiPend.Parameters.PlMes_si, CDate(mes))
+            End With
+            With strSQL
+                If g1g2 = 1 Then
+                    .Append("SELECT ISNULL(SUM(Qdade_si), 0) AS TotalSi FROM SiPend ")
+                Else
+                    .Append("SELECT ISNULL(SUM(Qdade_si * Preco_si), 0) AS TotalSi FROM SiPend ")
+                End If
+                .AppendFormat("WHERE Empresa_si = {0} AND Obra_si = {1} ", Repositorio.SiPend.Parameters.Empresa_si.Name, Repositorio.SiPend.Parameters.Obra_si.Name)
+                .AppendFormat("AND Prod_si = {0} AND Contrato_si = {1} ", Repositorio.SiPend.Parameters.Prod_si.Name, Repositorio.SiPend.Parameters.Contrato_si.Name)
+                .AppendFormat("AND Item_si = {0} AND Comp_si = {1} ", Repositorio.SiPend.Parameters.Item_si.Name, Repositorio.SiPend.Parameters.Comp_si.Name)
+                .AppendFormat("AND Ins_si = {0} ", Repositorio.SiPend.Parameters.Ins_si.Name)
+                .AppendFormat("AND PlMes_si {0} {1}", OperadorSql(operadorMes), Repositorio.SiPend.Parameters.PlMes_si.Name)
+            End With
+            oSiPend.LoadFromSql(strSQL.ToString, parametros)
+            If oSiPend.RowCount = 0 Then Return 0
+            Return CDbl(oSiPend.GetColumn("TotalSi"))
+        Catch ex As Exception
+            Throw
+        End Try
+    End Function
+
+    ''' <summary>
+    ''' True when the pending SI of the planned input in the month (ConsultarValSiPendPorInsumo, by
+    ''' the kind of the input) covers quantidade. Otherwise mensagem tells what is missing and the
+    ''' result is False. quantidadeDisponivel gets the pending SI, quantidadeDisponivelArred the same
+    ''' rounded to the configured quantity decimals (WQtdeCasasDec). The arguments between mensagem
+    ''' and quantidadeDisponivelArred and utilizaFisico are taken in the callers' order and do not
+    ''' change the check.
+    ''' </summary>
+    Public Function VerificarPlPendente(ByVal empresa As Integer, ByVal obra As String, ByVal mes As String, ByVal servico As String,
+                                        ByVal insumo As String, ByVal item As String, ByVal contrato As Integer, ByVal produto As Integer,
+                                        ByVal quantidade As Double, ByRef mensagem As String, Optional ByVal opcao1 As Boolean = False,
+                                        Optional ByVal vinculo As SiPendente.VinculoSiPedido = Nothing,
+                                        Optional ByRef quantidadeDisponivelArred As Double = 0, Optional ByVal utilizaFisico As Boolean = False,
+                                        Optional ByRef quantidadeDisponivel As Double = 0) As Boolean
+        Try
+            Dim oInsumo As Repositorio.InsumosInfo = ConsultarTipoSi(empresa, obra, insumo)
+            Dim g1g2 As Byte = If(oInsumo Is Nothing, CByte(1), CByte(oInsumo.G1G2_ins))
+            Dim casas As Integer = 6
+
+            Using oConfig As New GerConfiguracoesUAU
+                Dim oConfigGerais As Repositorio.ConfigGerais = oConfig.ConsultarConfigGeraisPorChave("ConfGeral", "WQtdeCasasDec")
+                If oConfigGerais.RowCount > 0 AndAlso IsNumeric(oConfigGerais.Valor_cfg) Then casas = CInt(oConfigGerais.Valor_cfg)
+            End Using
+
+            quantidadeDisponivel = ConsultarValSiPendPorInsumo(empresa, obra, mes, servico, insumo, item, contrato, produto, g1g2, "E")
+            quantidadeDisponivelArred = Math.Round(quantidadeDisponivel, casas, MidpointRounding.AwayFromZero)
+
+            If Math.Round(quantidade, casas, MidpointRounding.AwayFromZero) > quantidadeDisponivelArred Then
+                mensagem = String.Format("Planejamento insuficiente para o insumo {0} do serviço {1}, item {2}, no mês {3:MM/yyyy}. Disponível: {4}; necessário: {5}.",
+                                         insumo, servico, item, CDate(mes), quantidadeDisponivelArred, Math.Round(quantidade, casas, MidpointRounding.AwayFromZero))
+                Return False
+            End If
+
+            Return True
+        Catch ex As Exception
+            Throw
+        End Try
+    End Function
+
+    ''' <summary>
+    ''' The freight of the planned input in the month: the links (ItemPedSI) of the input that stand
+    ''' on a freight order (the NumPedFrete_ReqComp of a requisition of the work), 0 when there is none.
+    ''' </summary>
+    Public Function ConsultarValorSIFrete(ByVal empresa As Integer, ByVal obra As String, ByVal produto As Integer, ByVal contrato As Integer,
+                                          ByVal item As String, ByVal servico As String, ByVal insumo As String, ByVal mes As Date) As Double
+        Dim oItemPedSI As New Repositorio.ItemPedSI
+        Dim parametros As New System.Collections.Specialized.ListDictionary
+        Dim strSQL As New System.Text.StringBuilder
+        Try
+            With parametros
+                .Add(Repositorio.ItemPedSI.Parameters.Empresa_pedsi, empresa)
+                .Add(Repositorio.ItemPedSI.Parameters.Obra_pedsi, obra)
+                .Add(Repositorio.ItemPedSI.Parameters.Produto_pedsi, produto)
+                .Add(Repositorio.ItemPedSI.Parameters.Contrato_pedsi, contrato)
+                .Add(Repositorio.ItemPedSI.Parameters.Item_pedsi, item)
+                .Add(Repositorio.ItemPedSI.Parameters.Servico_pedsi, servico)
+                .Add(Repositorio.ItemPedSI.Parameters.InsVinc_pedsi, insumo)
+                .Add(Repositorio.ItemPedSI.Parameters.PlMes_pedsi, mes)
+            End With
+            With strSQL
+                .Append("SELECT ISNULL(SUM(Qtde_pedsi), 0) AS ValorFrete FROM ItemPedSI ")
+                .AppendFormat("WHERE Empresa_pedsi = {0} AND Obra_pedsi = {1} ", Repositorio.ItemPedSI.Parameters.Empresa_pedsi.Name, Repositorio.ItemPedSI.Parameters.Obra_pedsi.Name)
+                .AppendFormat("AND Produto_pedsi = {0} AND Contrato_pedsi = {1} ", Repositorio.ItemPedSI.Parameters.Produto_pedsi.Name, Repositorio.ItemPedSI.Parameters.Contrato_pedsi.Name)
+                .AppendFormat("AND Item_pedsi = {0} AND Servico_pedsi = {1} ", Repositorio.ItemPedSI.Parameters.Item_pedsi.Name, Repositorio.ItemPedSI.Parameters.Servico_pedsi.Name)
+                .AppendFormat("AND InsVinc_pedsi = {0} AND PlMes_pedsi = {1} ", Repositorio.ItemPedSI.Parameters.InsVinc_pedsi.Name, Repositorio.ItemPedSI.Parameters.PlMes_pedsi.Name)
+                .Append("AND EXISTS(SELECT NULL FROM RequisicaoCompra WHERE Empresa_ReqComp = Empresa_pedsi AND Obra_ReqComp = Obra_pedsi ")
+                .Append("AND NumPedFrete_ReqComp = NumPedido_pedsi)")
+            End With
+            oItemPedSI.LoadFromSql(strSQL.ToString, parametros)
+            If oItemPedSI.RowCount = 0 Then Return 0
+            Return CDbl(oItemPedSI.GetColumn("ValorFrete"))
+        Catch ex As Exception
+            Throw
+        End Try
+    End Function
+
+    ''' <summary>
+    ''' The pending SI of the work with the descriptions of its input (Insumos), service (PlanTotal),
+    ''' item (PlanTotal1, the item's row with Serv_plt '-1', with comDescricaoItem), product (PlanProd) and client (Pessoas)
+    ''' and its CompIns row: campos is the select list, grouped by its plain columns. The month
+    ''' (PlMes_si) is compared by operadorMes ("IN", "=", "&gt;=" ...) with meses, the callers' list of
+    ''' months. filtroInsumo is matched (LIKE) with the code or the description of the input. g1g2 1 or
+    ''' 2 keeps the inputs of that kind; insumo, contratoPl and produtoPl filter when their flag is
+    ''' set, itemPl and servicoPl when not empty. The other arguments are taken in the callers' order
+    ''' and do not filter.
+    ''' </summary>
+    Public Function ConsultarSiPendComDescricaoItem(ByVal empresa As Integer, ByVal obra As String, ByVal campos As String, ByVal meses As String,
+                                                    ByVal numero1 As Integer, ByVal filtroInsumo As String, ByVal contrato As Integer,
+                                                    ByVal comDescricaoItem As Boolean, ByVal operadorMes As String, ByVal g1g2 As Byte,
+                                                    ByVal insumo As String, ByVal filtrarInsumo As Boolean, ByVal contratoPl As Integer,
+                                                    ByVal opcao2 As Boolean, ByVal filtrarContratoPl As Boolean, ByVal produtoPl As Integer,
+                                                    ByVal filtrarProdutoPl As Boolean, ByVal itemPl As String, ByVal servicoPl As String) As UAUADODB.Recordset
+        Dim oSiPend As New Repositorio.SiPend
+        Dim parametros As New System.Collections.Specialized.ListDictionary
+        Dim strSQL As New System.Text.StringBuilder
+        Try
+            strSQL.Append(MontarConsultaSiPendComDescricao(empresa, obra, campos, meses, operadorMes, filtroInsumo, g1g2, "", comDescricaoItem, parametros))
+            With strSQL
+                If filtrarInsumo Then
+                    parametros.Add(Repositorio.SiPend.Parameters.Ins_si, insumo)
+                    .AppendFormat("AND Ins_si = {0} ", Repositorio.SiPend.Parameters.Ins_si.Name)
+                End If
+                If filtrarContratoPl Then
+                    parametros.Add(Repositorio.SiPend.Parameters.Contrato_si, contratoPl)
+                    .AppendFormat("AND Contrato_si = {0} ", Repositorio.SiPend.Parameters.Contrato_si.Name)
+                End If
+                If filtrarProdutoPl Then
+                    parametros.Add(Repositorio.SiPend.Parameters.Prod_si, produtoPl)
+                    .AppendFormat("AND Prod_si = {0} ", Repositorio.SiPend.Parameters.Prod_si.Name)
+                End If
+                If If(itemPl, "") <> "" Then
+                    parametros.Add(Repositorio.SiPend.Parameters.Item_si, itemPl)
+                    .AppendFormat("AND Item_si = {0} ", Repositorio.SiPend.Parameters.Item_si.Name)
+                End If
+                If If(servicoPl, "") <> "" Then
+                    parametros.Add(Repositorio.SiPend.Parameters.Comp_si, servicoPl)
+                    .AppendFormat("AND Comp_si = {0} ", Repositorio.SiPend.Parameters.Comp_si.Name)
+                End If
+                .Append(MontarGroupBy(campos))
+            End With
+            Return oSiPend.LoadSqlRecordset(strSQL.ToString, parametros)
+        Catch ex As Exception
+            Throw
+        End Try
+    End Function
+
+    ''' <summary>
+    ''' ConsultarSiPendComDescricaoItem for the planned inputs linked to the item of the contract
+    ''' (ItensContSi), in the callers' months (IN meses); the rows are in DefaultView.
+    ''' </summary>
+    Public Function ConsultarSiItemContrato(ByVal empresa As Integer, ByVal obra As String, ByVal meses As String, ByVal filtroInsumo As String,
+                                            ByVal contrato As Integer, ByVal itemContrato As Integer, ByVal campos As String,
+                                            ByVal opcao1 As Boolean) As Repositorio.SiPend
+        Dim oSiPend As New Repositorio.SiPend
+        Dim parametros As New System.Collections.Specialized.ListDictionary
+        Dim strSQL As New System.Text.StringBuilder
+        Try
+            With parametros
+                .Add(Repositorio.ItensContSi.Parameters.Contrato_ItSi, contrato)
+                .Add(Repositorio.ItensContSi.Parameters.Item_ItSi, itemContrato)
+            End With
+            Dim vinculo As String = String.Format("INNER JOIN ItensContSi ON Empresa_ItSi = Empresa_si AND Obra_ItSi = Obra_si AND Ins_ItSi = Ins_si " &
+                                                  "AND Serv_ItSi = Comp_si AND ItemPl_ItSi = Item_si AND Produto_ItSi = Prod_si AND ContratoPl_ItSi = Contrato_si " &
+                                                  "AND Contrato_ItSi = {0} AND Item_ItSi = {1} ",
+                                                  Repositorio.ItensContSi.Parameters.Contrato_ItSi.Name, Repositorio.ItensContSi.Parameters.Item_ItSi.Name)
+            strSQL.Append(MontarConsultaSiPendComDescricao(empresa, obra, campos, meses, "IN", filtroInsumo, 0, vinculo, True, parametros))
+            strSQL.Append(MontarGroupBy(campos))
+            oSiPend.LoadFromSql(strSQL.ToString, parametros)
+            Return oSiPend
         Catch ex As Exception
             Throw
         End Try
@@ -183,6 +501,107 @@ Public Class GerPlanejamento
     End Function
 
     ''' <summary>
+    ''' True when the planned cost of the service in the month (the sum of Qdade_pls * Coef_cins *
+    ''' Preco_cins of its inputs) covers valor. Otherwise mensagem tells the shortfall and the result
+    ''' is False. With retornaSaldo, saldo gets the planned cost less valor.
+    ''' </summary>
+    Public Function VerificarVerbaSuficienteNoServico(ByVal empresa As Integer, ByVal obra As String, ByVal contrato As Integer, ByVal produto As Integer,
+                                                      ByVal item As String, ByVal servico As String, ByVal mes As Date, ByVal valor As Double,
+                                                      ByRef mensagem As String, Optional ByRef saldo As Double = 0,
+                                                      Optional ByVal retornaSaldo As Boolean = False) As Boolean
+        Dim oPlanServ As New Repositorio.PlanServ
+        Dim parametros As New System.Collections.Specialized.ListDictionary
+        Dim strSQL As New System.Text.StringBuilder
+        Try
+            With parametros
+                .Add(Repositorio.PlanServ.Parameters.Empresa_pls, empresa)
+                .Add(Repositorio.PlanServ.Parameters.Obra_pls, obra)
+                .Add(Repositorio.PlanServ.Parameters.Prod_pls, produto)
+                .Add(Repositorio.PlanServ.Parameters.Contrato_pls, contrato)
+                .Add(Repositorio.PlanServ.Parameters.Item_pls, item)
+                .Add(Repositorio.PlanServ.Parameters.Serv_pls, servico)
+                .Add(Repositorio.PlanServ.Parameters.Mes_pls, mes)
+            End With
+            With strSQL
+                .Append("SELECT ISNULL(SUM(Qdade_pls * Coef_cins * Preco_cins), 0) AS Verba FROM PlanServ INNER JOIN CompIns ")
+                .Append("ON Empresa_cins = Empresa_pls AND Obra_cins = Obra_pls AND Prod_cins = Prod_pls AND Contrato_cins = Contrato_pls ")
+                .Append("AND Item_cins = Item_pls AND Comp_cins = Serv_pls AND Mes_cins = Mes_pls ")
+                .AppendFormat("WHERE Empresa_pls = {0} AND Obra_pls = {1} ", Repositorio.PlanServ.Parameters.Empresa_pls.Name, Repositorio.PlanServ.Parameters.Obra_pls.Name)
+                .AppendFormat("AND Prod_pls = {0} AND Contrato_pls = {1} ", Repositorio.PlanServ.Parameters.Prod_pls.Name, Repositorio.PlanServ.Parameters.Contrato_pls.Name)
+                .AppendFormat("AND Item_pls = {0} AND Serv_pls = {1} ", Repositorio.PlanServ.Parameters.Item_pls.Name, Repositorio.PlanServ.Parameters.Serv_pls.Name)
+                .AppendFormat("AND Mes_pls = {0}", Repositorio.PlanServ.Parameters.Mes_pls.Name)
+            End With
+            oPlanServ.LoadFromSql(strSQL.ToString, parametros)
+            Dim verba As Double = If(oPlanServ.RowCount = 0, 0, CDbl(oPlanServ.GetColumn("Verba")))
+
+            If retornaSaldo Then saldo = verba - valor
+
+            If Math.Round(valor, 2, MidpointRounding.AwayFromZero) > Math.Round(verba, 2, MidpointRounding.AwayFromZero) Then
+                mensagem = String.Format("Verba insuficiente no serviço {0} do item {1} no mês {2:MM/yyyy}. Planejado: {3:N2}; necessário: {4:N2}.",
+                                         servico, item, mes, verba, valor)
+                Return False
+            End If
+
+            Return True
+        Catch ex As Exception
+            Throw
+        End Try
+    End Function
+
+    ''' <summary>
+    ''' True when the original cost of the work (VwCalculoCusto) plus valor stays within the sum of its
+    ''' active value limits (ControleValorLimitePlanejado with TipoControle_cvlp and Status_cvlp 1), or
+    ''' when it has limits but none active. A work with no limit registered passes unless
+    ''' bloquearConfiguracaoNaoCadastrada. Otherwise mensagem tells why and the result is False.
+    ''' seGerouProc and opcao1 are taken in the callers' order and do not change the check.
+    ''' </summary>
+    Public Function ValidarValorLimiteObra(ByVal empresa As Integer, ByVal obra As String, ByVal valor As Double, ByVal usuario As String,
+                                           ByVal seGerouProc As Boolean, ByRef mensagem As String,
+                                           Optional ByVal opcao1 As Boolean = True, Optional ByVal bloquearConfiguracaoNaoCadastrada As Boolean = True) As Boolean
+        Dim oControle As New Repositorio.ControleValorLimitePlanejado
+        Dim oCompIns As New Repositorio.CompIns
+        Dim parametros As New System.Collections.Specialized.ListDictionary
+        Dim strSQL As New System.Text.StringBuilder
+        Try
+            parametros.Add(Repositorio.ControleValorLimitePlanejado.Parameters.Empresa_cvlp, empresa)
+            parametros.Add(Repositorio.ControleValorLimitePlanejado.Parameters.Obra_cvlp, obra)
+            With strSQL
+                .Append("SELECT COUNT(*) AS Qtde, ")
+                .Append("ISNULL(SUM(CASE WHEN TipoControle_cvlp = 1 AND Status_cvlp = 1 THEN 1 ELSE 0 END), 0) AS QtdeAtivos, ")
+                .Append("ISNULL(SUM(CASE WHEN TipoControle_cvlp = 1 AND Status_cvlp = 1 THEN ValorLimite_cvlp ELSE 0 END), 0) AS ValorLimite ")
+                .Append("FROM ControleValorLimitePlanejado ")
+                .AppendFormat("WHERE Empresa_cvlp = {0} AND Obra_cvlp = {1}", Repositorio.ControleValorLimitePlanejado.Parameters.Empresa_cvlp.Name, Repositorio.ControleValorLimitePlanejado.Parameters.Obra_cvlp.Name)
+            End With
+            oControle.LoadFromSql(strSQL.ToString, parametros)
+            If oControle.RowCount = 0 OrElse CInt(oControle.GetColumn("Qtde")) = 0 Then
+                If Not bloquearConfiguracaoNaoCadastrada Then Return True
+                mensagem = String.Format("Não há valor limite cadastrado para a obra {0}.", obra)
+                Return False
+            End If
+            If CInt(oControle.GetColumn("QtdeAtivos")) = 0 Then Return True
+            Dim limite As Double = CDbl(oControle.GetColumn("ValorLimite"))
+
+            parametros = New System.Collections.Specialized.ListDictionary
+            parametros.Add(Repositorio.CompIns.Parameters.Empresa_cins, empresa)
+            parametros.Add(Repositorio.CompIns.Parameters.Obra_cins, obra)
+            strSQL = New System.Text.StringBuilder
+            strSQL.Append("SELECT ISNULL(SUM(CustoTotalOriginal), 0) AS CustoTotalOriginal FROM VwCalculoCusto ")
+            strSQL.AppendFormat("WHERE Empresa_cins = {0} AND Obra_cins = {1}", Repositorio.CompIns.Parameters.Empresa_cins.Name, Repositorio.CompIns.Parameters.Obra_cins.Name)
+            oCompIns.LoadFromSql(strSQL.ToString, parametros)
+            Dim custo As Double = If(oCompIns.RowCount = 0, 0, CDbl(oCompIns.GetColumn("CustoTotalOriginal"))) + valor
+
+            If Math.Round(custo, 2, MidpointRounding.AwayFromZero) > Math.Round(limite, 2, MidpointRounding.AwayFromZero) Then
+                mensagem = String.Format("O custo planejado da obra {0} ({1:N2}) extrapola o valor limite da obra ({2:N2}).", obra, custo, limite)
+                Return False
+            End If
+
+            Return True
+        Catch ex As Exception
+            Throw
+        End Try
+    End Function
+
+    ''' <summary>
     ''' The description of the input of the work, or an empty string when the work has no such input.
     ''' </summary>
     Public Function BuscarDescrInsumosDaObra(ByVal empresa As Integer, ByVal obra As String, ByVal insumo As String) As String
@@ -260,6 +679,147 @@ Public Class GerPlanejamento
             Return WhereParameter.Dir.DESC
         End If
         Return WhereParameter.Dir.ASC
+    End Function
+
+    ''' <summary>
+    ''' The SQL comparison of the operand; Equal for any other.
+    ''' </summary>
+    Private Function OperadorSql(ByVal operador As WhereParameter.Operand) As String
+        Select Case operador
+            Case WhereParameter.Operand.NotEqual : Return "<>"
+            Case WhereParameter.Operand.GreaterThan : Return ">"
+            Case WhereParameter.Operand.GreaterThanOrEqual : Return ">="
+            Case WhereParameter.Operand.LessThan : Return "<"
+            Case WhereParameter.Operand.LessThanOrEqual : Return "<="
+        End Select
+        Return "="
+    End Function
+
+    ''' <summary>
+    ''' SELECT campos FROM SiPend with the tables of its descriptions, and the WHERE of the work,
+    ''' the months, the input filter and kind; vinculo is a join put after Insumos. meses is the
+    ''' callers' list of quoted MM/dd/yyyy months (as FormatarDataBD writes them), each taken as a
+    ''' parameter; operadorMes is one of IN, =, &lt;&gt;, &gt;, &gt;=, &lt;, &lt;= (= for any other).
+    ''' PlanTotal1 (the item's row, Serv_plt '-1') is joined only comDescricaoItem.
+    ''' </summary>
+    Private Function MontarConsultaSiPendComDescricao(ByVal empresa As Integer, ByVal obra As String, ByVal campos As String, ByVal meses As String,
+                                                      ByVal operadorMes As String, ByVal filtroInsumo As String, ByVal g1g2 As Byte,
+                                                      ByVal vinculo As String, ByVal comDescricaoItem As Boolean,
+                                                      ByVal parametros As System.Collections.Specialized.ListDictionary) As String
+        Dim strSQL As New System.Text.StringBuilder
+        With strSQL
+            .AppendFormat("SELECT {0} FROM SiPend ", campos)
+            .Append("INNER JOIN Insumos ON Insumos.Empresa_ins = Empresa_si AND Insumos.Obra_ins = Obra_si AND Insumos.Cod_ins = Ins_si ")
+            .Append(vinculo)
+            .Append("LEFT JOIN PlanTotal ON PlanTotal.Empresa_plt = Empresa_si AND PlanTotal.Obra_plt = Obra_si AND PlanTotal.Prod_plt = Prod_si ")
+            .Append("AND PlanTotal.Contrato_plt = Contrato_si AND PlanTotal.Item_plt = Item_si AND PlanTotal.Serv_plt = Comp_si ")
+            If comDescricaoItem Then
+                .Append("LEFT JOIN PlanTotal AS PlanTotal1 ON PlanTotal1.Empresa_plt = Empresa_si AND PlanTotal1.Obra_plt = Obra_si AND PlanTotal1.Prod_plt = Prod_si ")
+                .Append("AND PlanTotal1.Contrato_plt = Contrato_si AND PlanTotal1.Item_plt = Item_si AND PlanTotal1.Serv_plt = '-1' ")
+            End If
+            .Append("LEFT JOIN PlanProd ON PlanProd.Empresa_ppl = Empresa_si AND PlanProd.Obra_ppl = Obra_si AND PlanProd.Prod_ppl = Prod_si AND PlanProd.Contrato_ppl = Contrato_si ")
+            .Append("LEFT JOIN Pessoas ON Pessoas.Cod_pes = PlanProd.CodPes_ppl ")
+            .Append("LEFT JOIN CompIns ON CompIns.Empresa_cins = Empresa_si AND CompIns.Obra_cins = Obra_si AND CompIns.Prod_cins = Prod_si ")
+            .Append("AND CompIns.Contrato_cins = Contrato_si AND CompIns.Item_cins = Item_si AND CompIns.Comp_cins = Comp_si ")
+            .Append("AND CompIns.Ins_cins = Ins_si AND CompIns.Mes_cins = PlMes_si ")
+
+            parametros.Add(Repositorio.SiPend.Parameters.Empresa_si, empresa)
+            parametros.Add(Repositorio.SiPend.Parameters.Obra_si, obra)
+            .AppendFormat("WHERE Empresa_si = {0} AND Obra_si = {1} ", Repositorio.SiPend.Parameters.Empresa_si.Name, Repositorio.SiPend.Parameters.Obra_si.Name)
+
+            Dim nomesMeses As New List(Of String)
+            For Each mes As String In Split(If(meses, ""), ",")
+                mes = Trim(mes).Trim("'"c)
+                If mes = "" Then Continue For
+                Dim prmMes As UAUADODB.Parameter = UAUADODBUtil.CriaADODBAParameter("@PlMes_si" & nomesMeses.Count, SqlDbType.DateTime, 0)
+                parametros.Add(prmMes, Date.Parse(mes, Globalization.CultureInfo.InvariantCulture))
+                nomesMeses.Add(prmMes.Name)
+            Next
+            If nomesMeses.Count > 0 Then
+                Dim operador As String = UCase(Trim(If(operadorMes, "")))
+                If operador = "IN" Then
+                    .AppendFormat("AND PlMes_si IN ({0}) ", String.Join(", ", nomesMeses))
+                Else
+                    If Array.IndexOf(New String() {"=", "<>", ">", ">=", "<", "<="}, operador) < 0 Then operador = "="
+                    .AppendFormat("AND PlMes_si {0} {1} ", operador, nomesMeses(0))
+                End If
+            End If
+
+            If If(filtroInsumo, "") <> "" AndAlso filtroInsumo <> "%" Then
+                Dim prmFiltro As UAUADODB.Parameter = UAUADODBUtil.CriaADODBAParameter("@FiltroInsumo", SqlDbType.VarChar, 255)
+                parametros.Add(prmFiltro, filtroInsumo)
+                .AppendFormat("AND (Ins_si LIKE {0} OR Insumos.Descr_ins LIKE {0}) ", prmFiltro.Name)
+            End If
+            If g1g2 = 1 OrElse g1g2 = 2 Then
+                Dim prmG1G2 As UAUADODB.Parameter = UAUADODBUtil.CriaADODBAParameter("@G1G2_ins", SqlDbType.TinyInt, 0)
+                parametros.Add(prmG1G2, g1g2)
+                .AppendFormat("AND Insumos.G1G2_ins = {0} ", prmG1G2.Name)
+            End If
+        End With
+        Return strSQL.ToString
+    End Function
+
+    ''' <summary>
+    ''' " GROUP BY " and the plain columns of the select list campos (each without its alias), or an
+    ''' empty string when it has none. Constants are left out; of an item with an aggregate (SUM, MAX,
+    ''' MIN, COUNT, AVG) only the columns outside its aggregates are taken.
+    ''' </summary>
+    Private Function MontarGroupBy(ByVal campos As String) As String
+        Dim itens As New List(Of String)
+        Dim colunas As New List(Of String)
+        Dim nivel As Integer = 0
+        Dim inicio As Integer = 0
+        campos = If(campos, "")
+        For i As Integer = 0 To campos.Length
+            If i = campos.Length OrElse (campos(i) = ","c AndAlso nivel = 0) Then
+                itens.Add(campos.Substring(inicio, i - inicio).Trim())
+                inicio = i + 1
+            ElseIf campos(i) = "("c Then
+                nivel += 1
+            ElseIf campos(i) = ")"c Then
+                nivel -= 1
+            End If
+        Next
+        Dim agregado As New System.Text.RegularExpressions.Regex("\b(SUM|MAX|MIN|COUNT|AVG)\s*\(", System.Text.RegularExpressions.RegexOptions.IgnoreCase)
+        For Each item As String In itens
+            If item = "" OrElse item.StartsWith("'") OrElse IsNumeric(item.Split(" "c)(0)) Then Continue For
+            ' The alias is the text after the last " AS " outside parentheses.
+            nivel = 0
+            Dim fim As Integer = item.Length
+            For i As Integer = 0 To item.Length - 1
+                If item(i) = "("c Then
+                    nivel += 1
+                ElseIf item(i) = ")"c Then
+                    nivel -= 1
+                ElseIf nivel = 0 AndAlso String.Compare(item, i, " AS ", 0, 4, StringComparison.OrdinalIgnoreCase) = 0 Then
+                    fim = i
+                End If
+            Next
+            Dim expressao As String = item.Substring(0, fim).Trim()
+            If Not agregado.IsMatch(expressao) Then
+                colunas.Add(expressao)
+                Continue For
+            End If
+            ' Without its constants and aggregate calls, what stays of the item are its plain columns.
+            expressao = System.Text.RegularExpressions.Regex.Replace(expressao, "'[^']*'", "")
+            Dim achado As System.Text.RegularExpressions.Match = agregado.Match(expressao)
+            Do While achado.Success
+                Dim fecha As Integer = achado.Index + achado.Length
+                nivel = 1
+                Do While fecha < expressao.Length AndAlso nivel > 0
+                    If expressao(fecha) = "("c Then nivel += 1
+                    If expressao(fecha) = ")"c Then nivel -= 1
+                    fecha += 1
+                Loop
+                expressao = expressao.Remove(achado.Index, fecha - achado.Index)
+                achado = agregado.Match(expressao)
+            Loop
+            For Each coluna As System.Text.RegularExpressions.Match In System.Text.RegularExpressions.Regex.Matches(expressao, "\b(\w+\.)?\w+_\w+\b")
+                colunas.Add(coluna.Value)
+            Next
+        Next
+        If colunas.Count = 0 Then Return ""
+        Return " GROUP BY " & String.Join(", ", colunas)
     End Function
 
     ''' <summary>

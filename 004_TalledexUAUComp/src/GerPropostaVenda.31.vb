@@ -199,7 +199,7 @@ Partial Public Class GerPropostaVenda
                                            Return (Integer.Parse(aux(0)), Integer.Parse(aux(1)), Integer.Parse(aux(2)), aux(3).ToString())
                                        End Function))
 
-            somaParcelasSelecionadas = oPropParcInfo.Where(Function(parc) list.Contains((parc.NumParc_ppar, parc.NumParcGer_ppar, parc.NumEndParc_ppar, parc.Tipo_ppar))).Sum(Function(p) p.Valor_ppar)
+            somaParcelasSelecionadas = oPropParcInfo.Where(Function(parc) list.Contains((parc.NumProp_ppar, parc.NumParc_ppar, parc.NumParcGer_ppar, parc.Tipo_ppar))).Sum(Function(p) p.Valor_ppar)
 
             'testa a diferença entre parcelas geradas e parcelas recebidas para verificar se o valor abate em centavos
             If Decimal.Parse(listPropParcGeradas.Sum(Function(pg) pg.valorParcela).ToString("F6")) <> Decimal.Parse(somaParcelasSelecionadas.ToString("F6")) Then

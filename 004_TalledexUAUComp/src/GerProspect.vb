@@ -270,13 +270,12 @@ Partial Public Class GerProspect
 
             Do Until _LocalAtendimentoFilaCorretor.DefaultView.EOF
 
-                ' Queue entries registered today release the broker with status Cancelado. Entries
+                ' Queue entries registered today release the broker to the end of the queue. Entries
                 ' from earlier days are kept but repointed to -1 instead of this prospect.
                 If CDate(_LocalAtendimentoFilaCorretor.DefaultView.Fields(_LocalAtendimentoFilaCorretor.ColumnNamesCOM.DataCadStd_sfc).Value) = Date.Today Then
                     _GerLocalAtendimentoFila.LiberarCorretorFila(_LocalAtendimentoFilaCorretor.DefaultView.Fields(_LocalAtendimentoFilaCorretor.ColumnNamesCOM.NumStd_sfc).Value,
                                                                  _LocalAtendimentoFilaCorretor.DefaultView.Fields(_LocalAtendimentoFilaCorretor.ColumnNamesCOM.DataCadStd_sfc).Value,
-                                                                 _LocalAtendimentoFilaCorretor.DefaultView.Fields(_LocalAtendimentoFilaCorretor.ColumnNamesCOM.CodPes_sfc).Value,
-                                                                 GerLocalAtendimentoFila.eStatusStandSfc.Cancelado)
+                                                                 _LocalAtendimentoFilaCorretor.DefaultView.Fields(_LocalAtendimentoFilaCorretor.ColumnNamesCOM.CodPes_sfc).Value)
                 Else
 
                     _GerLocalAtendimentoFila.AlterarProspectLocalAtendimentoFilaCorretor(_LocalAtendimentoFilaCorretor.DefaultView.Fields(_LocalAtendimentoFilaCorretor.ColumnNamesCOM.NumStd_sfc).Value,

@@ -294,6 +294,22 @@ Partial Public Class GerProventoDesconto
                 Select cd.Codigo).ToArray()
     End Function
 
+    ''' <summary>
+    ''' Like pattern of the codes that suspend the incidence in the given reference table, as
+    ''' CodigosDeReferencia lists them: INSS 91 to 98 and FGTS 91 to 93 ("9#"), IRRF the
+    ''' four-digit codes 9011 to 9834 ("9###"). Other tables have none.
+    ''' </summary>
+    Private Function cdl(tipo As Integer) As String
+        Select Case tipo
+            Case _EnumCodigoReferencia.RubricaIncidenciaINSS.Codigo, _EnumCodigoReferencia.RubricaIncidenciaFGTS.Codigo
+                Return "9#"
+            Case _EnumCodigoReferencia.RubricaIncidenciaIRRF.Codigo
+                Return "9###"
+            Case Else
+                Return String.Empty
+        End Select
+    End Function
+
     Public Function RetornaCodigosIncidenciaIRRFFerias() As String
         Return RetornaCodigosIncidenciaVetor(CodigosReferenciaIncidenciaIRRFFerias)
     End Function

@@ -99,46 +99,34 @@ Partial Public Class GerRequisicaoCompra
                 .Query.AddResultColumn(ItensCotComparativos_temp.ColumnNames.PrecoFat_CompTemp)
                 .Query.AddResultExpression("CASE WHEN CodFornMinGeral_CompTemp IS NULL THEN '' ELSE cast([CodFornMinGeral_CompTemp] AS VARCHAR) + ' - ' + [FornMinGeral].[nome_pes] END [CodFornMinGeral_CompTemp]")
                 .Query.AddResultColumn(ItensCotComparativos_temp.ColumnNames.PrecoMinGeral_CompTemp)
-                .Query.AddJoin(ItensCotServ_temp.Parameters.Composicoes, Composicoes.ColumnNames.Cod_comp, ItensCotServ_temp.ColumnNames.Serv_ServTemp)
-                .Query.AddJoin(ItensCotServ_temp.Parameters.Pedidos,
-                               Pedidos.ColumnNames.Empresa_ped,
-                               ItensCotServ_temp.ColumnNames.Empresa_ServTemp,
-                               Pedidos.ColumnNames.Obra_ped,
-                               ItensCotServ_temp.ColumnNames.Obra_ServTemp,
-                               Pedidos.ColumnNames.Cod_ped,
-                               ItensCotServ_temp.ColumnNames.NumPedido_ServTemp)
-                .Query.AddJoin(ItensCotServ_temp.Parameters.RequisicaoCompra,
-                               RequisicaoCompra.ColumnNames.Empresa_ReqComp,
-                               ItensCotServ_temp.ColumnNames.Empresa_ServTemp,
-                               RequisicaoCompra.ColumnNames.Obra_ReqComp,
-                               ItensCotServ_temp.ColumnNames.Obra_ServTemp,
-                               RequisicaoCompra.ColumnNames.NumPed_ReqComp,
-                               ItensCotServ_temp.ColumnNames.NumPedido_ServTemp)
+                .Joins.Add("Composicoes", JoinParameter.enumJoinType.Inner)
+                .Joins("Composicoes").Serv_ServTemp.JoinColumn = Composicoes.ColumnNames.Cod_comp
+                .Joins.Add(Pedidos.es.TableName, JoinParameter.enumJoinType.Inner)
+                .Joins(Pedidos.es.TableName).Empresa_ServTemp.JoinColumn = Pedidos.ColumnNames.Empresa_ped
+                .Joins(Pedidos.es.TableName).Obra_ServTemp.JoinColumn = Pedidos.ColumnNames.Obra_ped
+                .Joins(Pedidos.es.TableName).NumPedido_ServTemp.JoinColumn = Pedidos.ColumnNames.Cod_ped
+                .Joins.Add(RequisicaoCompra.es.TableName, JoinParameter.enumJoinType.Inner)
+                .Joins(RequisicaoCompra.es.TableName).Empresa_ServTemp.JoinColumn = RequisicaoCompra.ColumnNames.Empresa_ReqComp
+                .Joins(RequisicaoCompra.es.TableName).Obra_ServTemp.JoinColumn = RequisicaoCompra.ColumnNames.Obra_ReqComp
+                .Joins(RequisicaoCompra.es.TableName).NumPedido_ServTemp.JoinColumn = RequisicaoCompra.ColumnNames.NumPed_ReqComp
                 ' This is a LEFT join, so requisitions without direct billing still appear,
                 ' with Contrato_rfd NULL.
-                .Query.AddJoin(ItensCotServ_temp.Parameters.RequisicoesFaturamentoDireto,
-                               RequisicoesFaturamentoDireto.ColumnNames.Empresa_rfd, "LEFT",
-                               ItensCotServ_temp.ColumnNames.Empresa_ServTemp, Nothing, Nothing,
-                               ItensCotServ_temp.Parameters.RequisicaoCompra,
-                               RequisicaoCompra.Parameters.ReqFatDireto_ReqComp, WhereParameter.Operand.Equal,
-                               RequisicoesFaturamentoDireto.ColumnNames.Num_rfd)
+                .Joins.Add("RequisicoesFaturamentoDireto", JoinParameter.enumJoinType.Left)
+                .Joins("RequisicoesFaturamentoDireto").Empresa_ServTemp.JoinColumn = RequisicoesFaturamentoDireto.ColumnNames.Empresa_rfd
+                .Joins("RequisicoesFaturamentoDireto").AddJoinCondition(.Joins(RequisicaoCompra.es.TableName), RequisicaoCompra.Parameters.ReqFatDireto_ReqComp, WhereParameter.Operand.Equal).JoinColumn = RequisicoesFaturamentoDireto.ColumnNames.Num_rfd
                 ' This is a LEFT join on company, project, order and service. Items with no
                 ' price comparison keep the prices NULL and the supplier texts empty.
-                .Query.AddJoin(ItensCotServ_temp.Parameters.ItensCotComparativos_temp,
-                               ItensCotComparativos_temp.ColumnNames.Empresa_CompTemp, "LEFT",
-                               ItensCotServ_temp.ColumnNames.Empresa_ServTemp, ItensCotComparativos_temp.ColumnNames.Obra_CompTemp, "LEFT",
-                               ItensCotServ_temp.ColumnNames.Obra_ServTemp, ItensCotComparativos_temp.ColumnNames.NumPed_CompTemp, "LEFT",
-                               ItensCotServ_temp.ColumnNames.NumPedido_ServTemp, ItensCotComparativos_temp.ColumnNames.InsServ_CompTemp, "LEFT",
-                               ItensCotServ_temp.ColumnNames.Serv_ServTemp)
-                .Query.AddJoin(ItensCotServ_temp.Parameters.Empresas,
-                               Empresas.ColumnNames.Codigo_emp,
-                               ItensCotServ_temp.ColumnNames.Empresa_ServTemp)
+                .Joins.Add(ItensCotComparativos_temp.es.TableName, JoinParameter.enumJoinType.Left)
+                .Joins(ItensCotComparativos_temp.es.TableName).Empresa_ServTemp.JoinColumn = ItensCotComparativos_temp.ColumnNames.Empresa_CompTemp
+                .Joins(ItensCotComparativos_temp.es.TableName).Obra_ServTemp.JoinColumn = ItensCotComparativos_temp.ColumnNames.Obra_CompTemp
+                .Joins(ItensCotComparativos_temp.es.TableName).NumPedido_ServTemp.JoinColumn = ItensCotComparativos_temp.ColumnNames.NumPed_CompTemp
+                .Joins(ItensCotComparativos_temp.es.TableName).Serv_ServTemp.JoinColumn = ItensCotComparativos_temp.ColumnNames.InsServ_CompTemp
+                .Joins.Add(Empresas.es.TableName, JoinParameter.enumJoinType.Inner)
+                .Joins(Empresas.es.TableName).Empresa_ServTemp.JoinColumn = Empresas.ColumnNames.Codigo_emp
 
-                .Query.AddJoin(ItensCotServ_temp.Parameters.Obras,
-                               Obras.ColumnNames.Empresa_obr,
-                               ItensCotServ_temp.ColumnNames.Empresa_ServTemp,
-                               Obras.ColumnNames.Cod_obr,
-                               ItensCotServ_temp.ColumnNames.Obra_ServTemp)
+                .Joins.Add(Obras.es.TableName, JoinParameter.enumJoinType.Inner)
+                .Joins(Obras.es.TableName).Empresa_ServTemp.JoinColumn = Obras.ColumnNames.Empresa_obr
+                .Joins(Obras.es.TableName).Obra_ServTemp.JoinColumn = Obras.ColumnNames.Cod_obr
             End With
 
             'Join com Pessoas (fornecedores do comparativo)

@@ -53,7 +53,7 @@ Partial Public Class GerSimulacao
                         ' The loop stops at the first confirmed item whose supplier and simulation
                         ' have no payment process yet. If every supplier already has one, the
                         ' method exits at the check below without writing anything.
-                        If Not Me.ExisteProcessoPgtoGeradoParaFornecedorDaSimulacao(info.GetColumn("Empresa_SimcServ"), info.GetColumn("Obra_SimcServ"), info.GetColumn("Cotacao_SimcServ"), info.GetColumn("CodForn_SimcServ"), info.GetColumn("NumSimu_SimcServ"), GerProcessoPagamento.TipoOrigemProcesso.CotacaoServ, CInt(If(possuiParcelas, Dbl(info.GetColumn("NumCsf_comp")), -1))) Then
+                        If Not Me.ExisteProcessoPgtoGeradoParaFornecedorDaSimulacao(info.GetColumn("Empresa_SimcServ"), info.GetColumn("Obra_SimcServ"), info.GetColumn("Cotacao_SimcServ"), info.GetColumn("CodForn_SimcServ"), info.GetColumn("NumSimu_SimcServ"), GerProcessoPagamento.TipoOrigemProcesso.Valor26, CInt(If(possuiParcelas, Dbl(info.GetColumn("NumCsf_comp")), -1))) Then
                             processoGeradoOK = True
                             Exit While
                         End If

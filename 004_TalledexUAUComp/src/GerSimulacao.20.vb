@@ -354,6 +354,50 @@ Partial Public Class GerSimulacao
     End Function
 
     ''' <summary>
+    ''' The users who approved the purchase closing of the quotation's simulation, on any site,
+    ''' once each, in the column Usuario.
+    ''' </summary>
+    Public Function ConsultarAprovacoesSimulacaoFechamentoCompra(empresa As Short, cotacao As Integer, simulacao As Integer) As AprovacaoFechamentoCompra
+        Dim AprovFc As New AprovacaoFechamentoCompra
+        Try
+            With AprovFc
+                .Query.Distinct = True
+                .Query.AddResultColumn("UsrAprov_apFC", "Usuario")
+                .Where.Empresa_apFC.Value = empresa
+                .Where.NumCot_apFC.Value = cotacao
+                .Where.NumeroSim_apFC.Value = simulacao
+                .Query.Load("AND")
+            End With
+            Return AprovFc
+        Catch ex As Exception
+            Throw
+        End Try
+    End Function
+
+    ''' <summary>
+    ''' Tells the purchase-closing approvers, by e-mail and internal mail
+    ''' (GerAprovacao.NotificarDesaprovacao), that usuario rejected the site confirmation of the
+    ''' quotation. The body names the company, quotation, simulation, whether the confirmation had
+    ''' been approved (aprovacaoConf) and the justification. A failed notice fails the result.
+    ''' </summary>
+    Private Function GerarNotificacoesReprovacaoConfirmacaoCotacaoPorObra(empresa As Short, cotacao As Integer, simulacao As Integer, aprovacaoConf As Byte,
+                                                                          justificativa As String, aprovadores As List(Of String), usuario As String,
+                                                                          ByRef strMensagem As String, aplicacaoReprovacao As enmAplicacaoReprovacao) As ResultadoExecucao
+        Dim corpoEmail As New System.Text.StringBuilder
+        Try
+            corpoEmail.AppendLine(String.Format("<br>Empresa: {0} - {1} <br> ", empresa, New GerEmpresas().ConsultarEmpresaChave(empresa).Desc_emp))
+            corpoEmail.AppendLine(String.Format("Cotação: {0} <br> ", cotacao))
+            corpoEmail.AppendLine(String.Format("Simulação: {0} <br> ", simulacao))
+            corpoEmail.AppendLine(String.Format("Confirmação: {0} <br> ", If(aprovacaoConf = EnumSituacaoSimulacao.simulacao_confirmada, "aprovada", "em aprovação")))
+            corpoEmail.AppendLine(String.Format("Justificativa: {0} <br> ", justificativa))
+
+            Return New GerAprovacao().NotificarDesaprovacao(aprovadores, usuario, corpoEmail, EnTipoAprovacao.Simulacao)
+        Catch ex As Exception
+            Throw
+        End Try
+    End Function
+
+    ''' <summary>
     ''' Removes the purchase-closing confirmation and then the approvals filtered by obra and
     ''' usuario. It opens no transaction of its own and rethrows any error to the caller.
     ''' </summary>

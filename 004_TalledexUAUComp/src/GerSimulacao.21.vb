@@ -287,7 +287,7 @@ Partial Public Class GerSimulacao
                 ' Adds one predicate per simulation row. Example: company 1, quotation 10
                 ' gives "( ... Empresa_SimcServ = 1 AND Cotacao_SimcServ = 10 AND
                 ' TipoProc_dproc = <Servico>) OR ".
-                strNumCotacao = strNumCotacao & "( ItensSimuladosConfServ.Empresa_SimcServ = " & objRepSimulacao.GetColumn("Empresa_sml") & " AND ItensSimuladosConfServ.Cotacao_SimcServ = " & objRepSimulacao.GetColumn("NumCot_sml") & " AND TipoProc_dproc = " & EnumTipoProcesso.Servico & ") OR "
+                strNumCotacao = strNumCotacao & "( ItensSimuladosConfServ.Empresa_SimcServ = " & objRepSimulacao.GetColumn("Empresa_sml") & " AND ItensSimuladosConfServ.Cotacao_SimcServ = " & objRepSimulacao.GetColumn("NumCot_sml") & " AND TipoProc_dproc = " & GerProcessoPagamento.TipoOrigemProcesso.Valor26 & ") OR "
                 objRepSimulacao.MoveNext()
             Loop
             CType(objRepSimulacao.DefaultView, UAUADODB.RecordsetClass).MoveFirst()

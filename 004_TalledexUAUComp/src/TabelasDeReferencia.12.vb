@@ -134,4 +134,16 @@ Partial Public Class TabelasDeReferencia
         Return lstTiposEventos
     End Function
 
+    ''' <summary>
+    ''' Procedimentos diagnósticos: no file holds this table's codes, so the list is the one already
+    ''' stored in TabelasESocial for its table type (saving it back changes nothing and marks nothing obsolete).
+    ''' </summary>
+    Public Function ProcedimentosDiagnosticos() As IList(Of DTOTabela)
+        Dim tipoTab = New EnumTabelaReferencia().ProcedimentosDiagnosticos.Codigo
+        Dim tabela As New TabelasESocial
+        tabela.Where.TipoTabela_tes.Value = tipoTab
+        tabela.Query.Load()
+        Return tabela.ToList(Of TabelasESocialInfo)().Select(Function(t) New DTOTabela() With {.TipoTabela = tipoTab, .Codigo = t.Codigo_tes, .Descricao = t.Descricao_tes, .Observacao = t.Observacao_tes}).ToList()
+    End Function
+
 End Class

@@ -187,6 +187,11 @@ Public Class ItemPedSIInfo
     End Property
 
     ''' <summary>
+    ''' The requisition the link was made for; held in memory only, ITEMPEDSI has no such column.
+    ''' </summary>
+    Public Property NumReq_pedsi() As Integer
+
+    ''' <summary>
     ''' The column-name object is created on the first call and reused per instance.
     ''' </summary>
     Function ColumnNames() As ItemPedSIColumnNames

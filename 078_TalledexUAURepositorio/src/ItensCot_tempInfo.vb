@@ -597,6 +597,13 @@ Protected _TipoFrete_temp As Nullable(Of Byte)
 		End Set
 	End Property
 
+	''' <summary>
+	''' The purchase order (OC) the item was discarded from, and the action on the item; held in
+	''' memory only, ItensCot_temp has no such columns.
+	''' </summary>
+	Public Property OrdemCompra_temp() As Integer
+	Public Property Acao() As Byte
+
 
 	''' <summary>
 	''' The helper is created on the first call and cached on this instance. Later calls return the

@@ -162,6 +162,12 @@ Public Class PropostaComissaoParcelamentoInfo
         End Set
     End Property
 
+    ''' <summary>
+    ''' Due date of the commission installment, kept in memory only: no column of the table holds
+    ''' it, so it is filled only where a query returns a column of this name.
+    ''' </summary>
+    Public Property DataVctoPcp As Date
+
     Private colunas As _PropostaComissaoParcelamento.PropostaComissaoParcelamentoColumnNames
     ''' <summary>
     ''' Built on the first call and reused for this instance.

@@ -1797,6 +1797,13 @@ Public MustInherit Class _Cotacao
         End Get
     End Property
 
+    ''' <summary>The tables Cotacao is joined with, by the name each join is added under.</summary>
+    <System.Runtime.InteropServices.ComVisible(False)>
+    Public NotInheritable Class Relations
+        Public Const ItensCotPrecoMeta As String = "ItensCotPrecoMeta"
+        Public Const PrecoMeta As String = "PrecoMeta"
+    End Class
+
 
 #End Region
 

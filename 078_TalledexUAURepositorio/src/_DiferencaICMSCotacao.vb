@@ -1095,6 +1095,12 @@ MustInherit Public Class _DiferencaICMSCotacao
 		End Get
 	End Property
 
+	''' <summary>The tables DiferencaICMSCotacao is joined with, by the name each join is added under.</summary>
+	<System.Runtime.InteropServices.ComVisible(False)>
+	Public NotInheritable Class Relations
+		Public Const ItensCotacao As String = "ItensCotacao"
+	End Class
+
 	<ComVisible(False)>
 	Public Class JoinsProxy
 		Inherits Talledex.UAU.DAL.DynamicQuery.ListJoinsParameter

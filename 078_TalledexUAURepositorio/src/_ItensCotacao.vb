@@ -837,6 +837,12 @@ Public MustInherit Class _ItensCotacao
 			Return _joins
 		End Get
 	End Property
+
+	''' <summary>The tables ItensCotacao is joined with, by the name each join is added under.</summary>
+	<System.Runtime.InteropServices.ComVisible(False)>
+	Public NotInheritable Class Relations
+		Public Const Cotacao As String = "Cotacao"
+	End Class
 #End Region
 
 #Region "IBusinessEntity Insert, Update and Delete"

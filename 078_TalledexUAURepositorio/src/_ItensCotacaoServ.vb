@@ -1124,6 +1124,12 @@ End Property
 		End Get
 	End Property
 
+	''' <summary>The tables ItensCotacaoServ is joined with, by the name each join is added under.</summary>
+	<System.Runtime.InteropServices.ComVisible(False)>
+	Public NotInheritable Class Relations
+		Public Const Cotacao As String = "Cotacao"
+	End Class
+
 	Private _joins as JoinsProxy = Nothing
 
 

@@ -1350,6 +1350,12 @@ Public MustInherit Class _ItensSimuladosConf
 		End Get
 	End Property
 
+	''' <summary>The tables ItensSimuladosConf is joined with, by the name each join is added under.</summary>
+	<System.Runtime.InteropServices.ComVisible(False)>
+	Public NotInheritable Class Relations
+		Public Const DiferencaICMSCotacao As String = "DiferencaICMSCotacao"
+	End Class
+
 #End Region	
 
 #Region "ItensSimuladosConf_Validate"
