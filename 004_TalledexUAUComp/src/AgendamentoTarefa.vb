@@ -285,6 +285,16 @@ Public Class Enumeradores
     End Enum
 #End Region
 
+#Region "TipoCategoria"
+    ''' <summary>
+    ''' Tipo do estágio automático do terreno (Tipo_EstGTerr / Tipo_EstTerr; 0 or less is none).
+    ''' </summary>
+    Public Enum TipoCategoria
+        CategoriasDeEstagio = 1
+        CategoriasDePropostaDeTerreno = 2
+    End Enum
+#End Region
+
 #Region "TipoDataRetorno"
     Enum TipoDataRetorno
         InicioMes

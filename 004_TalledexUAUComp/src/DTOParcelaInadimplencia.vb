@@ -4,6 +4,43 @@
 ''' </summary>
 Public Class DTOParcelaInadimplencia
 
+    Public Sub New()
+    End Sub
+
+    ''' <summary>
+    ''' Copies the instalment the inadimplência service returned, field by field as
+    ''' InadimplenciaProxy does; usuario stands for UsrCad_spc when the instalment brings none.
+    ''' </summary>
+    Public Sub New(usuario As String, parcela As Talledex.UAU.Dal.Interfaces.Dto.IParcelaEmAtrasoDTO)
+        Me.Acao = parcela.Acao
+        Me.ValorPago = parcela.ValorPago
+        Me.Empresa_prc = parcela.Empresa_prc
+        Me.Obra_Prc = parcela.Obra_Prc
+        Me.NumVend_prc = parcela.NumVend_prc
+        Me.Cliente_CVen = parcela.Cliente_CVen
+        Me.Cod_pes = parcela.Cliente_CVen
+        Me.Nome_pes = parcela.Nome_pes
+        Me.Data_Prc = parcela.Data_Prc
+        Me.Valor_Prc = parcela.Valor_Prc
+        Me.Tipo_Prc = parcela.Tipo_Prc
+        Me.NumParc_Prc = parcela.NumParc_Prc
+        Me.NumParcGer_Prc = parcela.NumParcGer_Prc
+        Me.Descr_obr = parcela.Descr_obr
+        Me.Desc_emp = parcela.Desc_emp
+        Me.Data_Ven = parcela.Data_Ven
+        Me.Tipo_CVen = parcela.Tipo_Cven
+        Me.DiasDeAtraso = parcela.DiasDeAtraso
+        Me.ChaveOrdenar = parcela.Chave
+        Me.RegraUtilizada = parcela.RegraUtilizada
+        If parcela.DataCad_spc.HasValue Then Me.DataCad_spc = parcela.DataCad_spc.Value
+        Me.UsrCad_spc = If(parcela.UsrCad_spc, usuario)
+        If parcela.DataBaixa_spc.HasValue Then Me.DataBaixa_spc = parcela.DataBaixa_spc.Value
+        Me.UsrBaixa_spc = parcela.UsrBaixa_spc
+        Me.Status_spc = parcela.Status_spc
+        Me.Num_spc = parcela.Num_spc
+        Me.NovoIdContrato_spc = parcela.NovoIdContrato_spc
+    End Sub
+
     Public Property Acao As String
 
     Public Property ValorPago As Double

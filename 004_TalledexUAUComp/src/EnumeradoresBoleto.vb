@@ -98,6 +98,13 @@ Public Class EnumeradoresBoleto
         CancelamentoDebitoAutomatico = 5
         AlteracaoDeVencimentoEValor = 6
         AlteracaoDeValor = 7
+        ConcederAbatimento = 8
+        CancelarAbatimento = 9
+        AlterarControleParticipante = 10
+        AlterarNumeroControle = 11
+        AlteracaoJurosPercentual = 12
+        DispensarJuros = 13
+        Protestar = 14
     End Enum
 
     ''' <summary>

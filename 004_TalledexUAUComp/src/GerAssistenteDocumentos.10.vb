@@ -34,6 +34,16 @@ Partial Public Class GerAssistenteDocumentos
         NaoTitular
         Avalista
     End Enum
+
+    ''' <summary>
+    ''' Tipo do cliente da venda (Tipo_Cven) para proprietário e depositário da unidade:
+    ''' Proprietario - 6
+    ''' Depositario - 7
+    ''' </summary>
+    Enum TipoCli
+        Proprietario = 6
+        Depositario = 7
+    End Enum
 #End Region
 
     ''' <summary>

@@ -18,48 +18,48 @@ Partial Public Class GerAssistenteDocumentos
 
             With obj
                 .Query.AddResultColumn(_PropostaItens.ColumnNames.Empresa_pit)
-                .Query.AddResultColumn(_PropostaItens.ColumnNames.Prod_pit, _PrdSrv.ColumnNames.Numero)
-                .Query.AddResultColumn(_PropostaItens.ColumnNames.Qtde_pit, _PrdSrv.ColumnNames.Quantidade)
-                .Query.AddResultColumn(_PrdSrv.ColumnNames.Descricao_psc, _PrdSrv.ColumnNames.Descricao)
-                .Query.AddResultColumn(_PrdSrv.ColumnNames.Unidade_psc, _PrdSrv.ColumnNames.Unidade)
-                .Query.AddResultColumn(_Unidade.ColumnNames.Identificador_unid, _Unidade.ColumnNames.Identificador)
-                .Query.AddResultColumn(_Unidade.ColumnNames.FracaoIdeal_unid, _Unidade.ColumnNames.FracaoIdeal)
-                .Query.AddResultColumn(_Unidade.ColumnNames.FracaoIdeal_unid, _Unidade.ColumnNames.FracaoIdeal)
-                .Query.AddResultColumn(_Unidade.ColumnNames.C1_unid, _Unidade.ColumnNames.c1_Ali)
-                .Query.AddResultColumn(_CEP.ColumnNames.CEP_Logr, _Unidade.ColumnNames.CEP_unidade)
-                .Query.AddResultColumn(_LogBairro.ColumnNames.Desc_Logr, _UnidadeDetalhe.ColumnNames.Logradouro)
-                .Query.AddResultColumn(_Bairro.ColumnNames.Desc_brr, _UnidadeDetalhe.ColumnNames.Bairro)
-                .Query.AddResultColumn(_Cidades.ColumnNames.Desc_cid, _UnidadeDetalhe.ColumnNames.Cidade_unidade)
-                .Query.AddResultColumn(_Uf.ColumnNames.DescUF_cid, _UnidadeDetalhe.ColumnNames.UF_unidade)
-                .Query.AddResultColumn(_UnidadeDetalhe.ColumnNames.TipoImovel_Udt, _UnidadeDetalhe.ColumnNames.Tipo_Imovel)
-                .Query.AddResultColumn(_UnidadeDetalhe.ColumnNames.ReterPrimAluguel_udt, _UnidadeDetalhe.ColumnNames.Reter_1_aluguel)
+                .Query.AddResultColumn(_PropostaItens.ColumnNames.Prod_pit, "Numero")
+                .Query.AddResultColumn(_PropostaItens.ColumnNames.Qtde_pit, "Quantidade")
+                .Query.AddResultColumn(_PrdSrv.ColumnNames.Descricao_psc, "Descricao")
+                .Query.AddResultColumn(_PrdSrv.ColumnNames.Unidade_psc, "Unidade")
+                .Query.AddResultColumn(_UnidadePer.ColumnNames.Identificador_unid, "Identificador")
+                .Query.AddResultColumn(_UnidadePer.ColumnNames.FracaoIdeal_unid, "FracaoIdeal")
+                .Query.AddResultColumn(_UnidadePer.ColumnNames.FracaoIdeal_unid, "FracaoIdeal")
+                .Query.AddResultColumn(_UnidadePer.ColumnNames.C1_unid, "c1_Ali")
+                .Query.AddResultColumn(_Logradouro.ColumnNames.CEP_Logr, "CEP_unidade")
+                .Query.AddResultColumn(_Logradouro.ColumnNames.Desc_Logr, "Logradouro")
+                .Query.AddResultColumn(_Bairro.ColumnNames.Desc_brr, "Bairro")
+                .Query.AddResultColumn(_Cidades.ColumnNames.Desc_cid, "Cidade_unidade")
+                .Query.AddResultColumn(_Cidades.ColumnNames.DescUF_cid, "UF_unidade")
+                .Query.AddResultColumn(_UnidadeDetalhe.ColumnNames.TipoImovel_Udt, "Tipo_Imovel")
+                .Query.AddResultColumn(_UnidadeDetalhe.ColumnNames.ReterPrimAluguel_udt, "Reter_1_aluguel")
                 ' These aliases are literal strings rather than ColumnNames constants. They become
                 ' result column names exactly as written.
                 .Query.AddResultColumn(_UnidadeDetalhe.ColumnNames.PorcPrimAluguel_udt, "%_retencao_do_1_aluguel")
-                .Query.AddResultColumn(_UnidadeDetalhe.ColumnNames.QtdeParcPrimAluguel_udt, _UnidadeDetalhe.ColumnNames.Qtde_parcelas_retencao)
-                .Query.AddResultColumn(_UnidadeDetalhe.ColumnNames.ComplEnd_udt, _UnidadeDetalhe.ColumnNames.Complemento)
-                .Query.AddResultColumn(_UnidadeDetalhe.ColumnNames.ReferEnd_udt, _UnidadeDetalhe.ColumnNames.Referencia)
-                .Query.AddResultColumn(_UnidadeDetalhe.ColumnNames.DiasAlugar_udt, _UnidadeDetalhe.ColumnNames.Dias_para_alugar)
-                .Query.AddResultColumn(_UnidadeDetalhe.ColumnNames.PorcTaxaAdm_udt, _UnidadeDetalhe.ColumnNames.Taxa_administracao)
-                .Query.AddResultColumn(_UnidadeDetalhe.ColumnNames.ValCondominio_udt, _UnidadeDetalhe.ColumnNames.Valor_condominio)
-                .Query.AddResultColumn(_UnidadeDetalhe.ColumnNames.DataCapta_udt, _UnidadeDetalhe.ColumnNames.Data_captacao)
+                .Query.AddResultColumn(_UnidadeDetalhe.ColumnNames.QtdeParcPrimAluguel_udt, "Qtde_parcelas_retencao")
+                .Query.AddResultColumn(_UnidadeDetalhe.ColumnNames.ComplEnd_udt, "Complemento")
+                .Query.AddResultColumn(_UnidadeDetalhe.ColumnNames.ReferEnd_udt, "Referencia")
+                .Query.AddResultColumn(_UnidadeDetalhe.ColumnNames.DiasAlugar_udt, "Dias_para_alugar")
+                .Query.AddResultColumn(_UnidadeDetalhe.ColumnNames.PorcTaxaAdm_udt, "Taxa_administracao")
+                .Query.AddResultColumn(_UnidadeDetalhe.ColumnNames.ValCondominio_udt, "Valor_condominio")
+                .Query.AddResultColumn(_UnidadeDetalhe.ColumnNames.DataCapta_udt, "Data_captacao")
                 ' Each date is selected twice under two aliases, at this line and at the bloco
                 ' dates below. Both columns must stay in the result.
-                .Query.AddResultColumn(_UnidadeDetalhe.ColumnNames.DataCapta_udt, _UnidadeDetalhe.ColumnNames.Data_captacao_extenso)
-                .Query.AddResultColumn(_UnidadeDetalhe.ColumnNames.TipoContrato_udt, _UnidadeDetalhe.ColumnNames.Tipo_do_contrato)
-                .Query.AddResultColumn(_UnidadeDetalhe.ColumnNames.QtdeQuarto_udt, _UnidadeDetalhe.ColumnNames.Quartos)
-                .Query.AddResultColumn(_UnidadeDetalhe.ColumnNames.QtdeSuite_udt, _UnidadeDetalhe.ColumnNames.Suites)
-                .Query.AddResultColumn(_UnidadeDetalhe.ColumnNames.QtdeGaragem_udt, _UnidadeDetalhe.ColumnNames.Garagens)
-                .Query.AddResultColumn(_UnidadeDetalhe.ColumnNames.Descr_udt, _UnidadeDetalhe.ColumnNames.Descricao_unid)
+                .Query.AddResultColumn(_UnidadeDetalhe.ColumnNames.DataCapta_udt, "Data_captacao_extenso")
+                .Query.AddResultColumn(_UnidadeDetalhe.ColumnNames.TipoContrato_udt, "Tipo_do_contrato")
+                .Query.AddResultColumn(_UnidadeDetalhe.ColumnNames.QtdeQuarto_udt, "Quartos")
+                .Query.AddResultColumn(_UnidadeDetalhe.ColumnNames.QtdeSuite_udt, "Suites")
+                .Query.AddResultColumn(_UnidadeDetalhe.ColumnNames.QtdeGaragem_udt, "Garagens")
+                .Query.AddResultColumn(_UnidadeDetalhe.ColumnNames.Descr_udt, "Descricao_unid")
                 .Query.AddResultColumn(_ObraBlocoEtapa.ColumnNames.Descr_obe, "Bloco/etapa")
-                .Query.AddResultColumn(_ObraBlocoEtapa.ColumnNames.DataInicio_obe, _UnidadeDetalhe.ColumnNames.Bloco_data_inicio)
-                .Query.AddResultColumn(_ObraBlocoEtapa.ColumnNames.DataInicio_obe, _UnidadeDetalhe.ColumnNames.Bloco_data_inicio_extenso)
-                .Query.AddResultColumn(_ObraBlocoEtapa.ColumnNames.DataFim_obe, _UnidadeDetalhe.ColumnNames.Bloco_data_fim)
-                .Query.AddResultColumn(_ObraBlocoEtapa.ColumnNames.DataFim_obe, _UnidadeDetalhe.ColumnNames.Bloco_data_fim_extenso)
-                .Query.AddResultColumn(_ObraBlocoEtapa.ColumnNames.DataEntrega_obe, _UnidadeDetalhe.ColumnNames.Bloco_data_entrega)
-                .Query.AddResultColumn(_ObraBlocoEtapa.ColumnNames.DataEntrega_obe, _UnidadeDetalhe.ColumnNames.Bloco_data_entrega_extenso)
-                .Query.AddResultColumn(_Edificio.ColumnNames.Desc_edf, _UnidadeDetalhe.ColumnNames.Nome_do_Edificio)
-                .Query.AddResultColumn(_Finalidade.ColumnNames.Descr_fin, _UnidadeDetalhe.ColumnNames.Finalidade)
+                .Query.AddResultColumn(_ObraBlocoEtapa.ColumnNames.DataInicio_obe, "Bloco_data_inicio")
+                .Query.AddResultColumn(_ObraBlocoEtapa.ColumnNames.DataInicio_obe, "Bloco_data_inicio_extenso")
+                .Query.AddResultColumn(_ObraBlocoEtapa.ColumnNames.DataFim_obe, "Bloco_data_fim")
+                .Query.AddResultColumn(_ObraBlocoEtapa.ColumnNames.DataFim_obe, "Bloco_data_fim_extenso")
+                .Query.AddResultColumn(_ObraBlocoEtapa.ColumnNames.DataEntrega_obe, "Bloco_data_entrega")
+                .Query.AddResultColumn(_ObraBlocoEtapa.ColumnNames.DataEntrega_obe, "Bloco_data_entrega_extenso")
+                .Query.AddResultColumn(_Edificio.ColumnNames.Desc_edf, "Nome_do_Edificio")
+                .Query.AddResultColumn(_Finalidade.ColumnNames.Descr_fin, "Finalidade")
                 .Query.AddResultExpression(unidadeCustomFields)
                 ' Final capture date: DataCapta_udt moved forward by DiasAlugar_udt days. A null
                 ' day count returns the capture date unchanged. A null capture date gives null
@@ -67,13 +67,13 @@ Partial Public Class GerAssistenteDocumentos
                 .Query.AddResultExpression("CASE WHEN UnidadeDetalhe.DiasAlugar_udt IS NULL  " & vbCrLf &
                                                 "     THEN UnidadeDetalhe.DataCapta_udt  " & vbCrLf &
                                                 "    ELSE DATEADD(DAY, UnidadeDetalhe.DiasAlugar_udt, UnidadeDetalhe.DataCapta_udt)  " & vbCrLf &
-                                               "    END", _UnidadeDetalhe.ColumnNames.Data_final_captacao)
+                                               "    END", "Data_final_captacao")
                 ' This is the same expression under a second alias. Each alias is its own result
                 ' column, so an edit to one CASE must be copied to the other.
                 .Query.AddResultExpression("CASE WHEN UnidadeDetalhe.DiasAlugar_udt IS NULL  " & vbCrLf &
                                                "     THEN UnidadeDetalhe.DataCapta_udt  " & vbCrLf &
                                                "    ELSE DATEADD(DAY, UnidadeDetalhe.DiasAlugar_udt, UnidadeDetalhe.DataCapta_udt)  " & vbCrLf &
-                                           "    END", _UnidadeDetalhe.ColumnNames.Data_final_captacao_extenso)
+                                           "    END", "Data_final_captacao_extenso")
                 ' Valor depends on the contract type. Types 1, 2 and 4 use quantity times unit
                 ' price: 2 × 150000 gives 300000.00. Every other type, including a null type when
                 ' no UnidadeDetalhe row matches, uses quantity times a percentage of
@@ -130,16 +130,16 @@ Partial Public Class GerAssistenteDocumentos
                 ' TabValMin is joined through the source that RetornaJoinValMin returns, matched
                 ' on unit code, product and company from UnidadePer. Its Valor_cpp feeds only the
                 ' percentage branch of Valor.
-                .Joins.Add(RetornaJoinValMin(), _TabValMin.TableName, JoinParameter.enumJoinType.Left, True)
-                With .Joins(_TabValMin.TableName)
+                .Joins.Add(RetornaJoinValMin(), "TabValMin", JoinParameter.enumJoinType.Left, True)
+                With .Joins("TabValMin")
                     With .AddJoinCondition(obj.Joins(_UnidadePer.TableName), _UnidadePer.Parameters.Codigo_Unid, WhereParameter.Operand.Equal)
-                        .JoinColumn = _TabValMin.ColumnNames.codigo_cpp
+                        .JoinColumn = _CategoriasPrecoProd.ColumnNames.codigo_cpp
                     End With
                     With .AddJoinCondition(obj.Joins(_UnidadePer.TableName), _UnidadePer.Parameters.Prod_unid, WhereParameter.Operand.Equal)
-                        .JoinColumn = _TabValMin.ColumnNames.NumProd_cpp
+                        .JoinColumn = _CategoriasPrecoProd.ColumnNames.NumProd_cpp
                     End With
                     With .AddJoinCondition(obj.Joins(_UnidadePer.TableName), _UnidadePer.Parameters.Empresa_unid, WhereParameter.Operand.Equal)
-                        .JoinColumn = _TabValMin.ColumnNames.Empresa_cpp
+                        .JoinColumn = _CategoriasPrecoProd.ColumnNames.Empresa_cpp
                     End With
                 End With
                 ' Edificio and Finalidade are keyed from UnidadeDetalhe. Without a detail row, the

@@ -62,14 +62,14 @@ Partial Public Class GerAssistenteDocumentos
 
             ' Both joins are inner joins, so a group whose installment type or due-date type has
             ' no matching row is left out of the result.
-            propostaLogParc.Joins.Add(CodeBO.Parcelas, dml.JoinParameter.enumJoinType.InnerJoin)
+            propostaLogParc.Joins.Add(CodeBO.Parcelas, JoinParameter.enumJoinType.InnerJoin)
             propostaLogParc.Joins(CodeBO.Parcelas).TipoPar_plp.JoinColumn = Parcelas.ColumnNames.Tipo_par
 
-            propostaLogParc.Joins.Add(CodeBO.TipoVenc, dml.JoinParameter.enumJoinType.InnerJoin)
+            propostaLogParc.Joins.Add(CodeBO.TipoVenc, JoinParameter.enumJoinType.InnerJoin)
             propostaLogParc.Joins(CodeBO.TipoVenc).CodTv_plp.JoinColumn = TipoVenc.ColumnNames.Cod_tv
 
             propostaLogParc.Where.NumProp_plp.Value = numProposta
-            propostaLogParc.Query.Load(dml.WhereParameter.Conj.And)
+            propostaLogParc.Query.Load(WhereParameter.Conj.And)
 
             Return propostaLogParc
 
@@ -104,10 +104,10 @@ Partial Public Class GerAssistenteDocumentos
 
             ' Left joins keep commission entries whose role or person is not found; those rows
             ' carry null "Nome" or "Cargo".
-            controleComissao.Joins.Add(CodeBO.Cargos, dml.JoinParameter.enumJoinType.LeftJoin)
+            controleComissao.Joins.Add(CodeBO.Cargos, JoinParameter.enumJoinType.LeftJoin)
             controleComissao.Joins(CodeBO.Cargos).CodCargo_ctrc.JoinColumn = Cargos.ColumnNames.Cod_cad
 
-            controleComissao.Joins.Add(CodeBO.Pessoas, dml.JoinParameter.enumJoinType.LeftJoin)
+            controleComissao.Joins.Add(CodeBO.Pessoas, JoinParameter.enumJoinType.LeftJoin)
             controleComissao.Joins(CodeBO.Pessoas).CodPes_ctrc.JoinColumn = Pessoas.ColumnNames.Cod_pes
 
             controleComissao.Where.Empresa_ctrc.Value = codEmpresa
@@ -121,7 +121,7 @@ Partial Public Class GerAssistenteDocumentos
             controleComissao.Query.AddGroupBy(Pessoas.ColumnNames.Nome_pes)
             controleComissao.Query.AddGroupBy(Cargos.ColumnNames.Descr_cad)
 
-            controleComissao.Query.Load(dml.WhereParameter.Conj.And)
+            controleComissao.Query.Load(WhereParameter.Conj.And)
 
             Return controleComissao
 
@@ -157,28 +157,28 @@ Partial Public Class GerAssistenteDocumentos
             propostaVenda.Query.AddResultColumn(Pessoas.ColumnNames.Nome_pes, "Nome")
             propostaVenda.Query.AddResultColumn(Cargos.ColumnNames.Descr_cad, "Cargo")
 
-            propostaVenda.Joins.Add(CodeBO.PropostaComissao, dml.JoinParameter.enumJoinType.LeftJoin)
+            propostaVenda.Joins.Add(CodeBO.PropostaComissao, JoinParameter.enumJoinType.LeftJoin)
             propostaVenda.Joins(CodeBO.PropostaComissao).NumProp_pven.JoinColumn = PropostaComissao.ColumnNames.NumProp_pcs
 
 
             ' The installment rows are matched on both the proposal number and the commission
             ' number, so each commission only counts its own installments.
-            propostaVenda.Joins.Add(CodeBO.PropostaComissaoParcelamento, dml.JoinParameter.enumJoinType.LeftJoin)
+            propostaVenda.Joins.Add(CodeBO.PropostaComissaoParcelamento, JoinParameter.enumJoinType.LeftJoin)
             propostaVenda.Joins(CodeBO.PropostaComissaoParcelamento).AddJoinCondition(propostaVenda.Joins(CodeBO.PropostaComissao),
-            PropostaComissao.Parameters.NumProp_pcs, dml.WhereParameter.Operand.Equal).JoinColumn = PropostaComissaoParcelamento.ColumnNames.NumProp_pcp
+            PropostaComissao.Parameters.NumProp_pcs, WhereParameter.Operand.Equal).JoinColumn = PropostaComissaoParcelamento.ColumnNames.NumProp_pcp
             propostaVenda.Joins(CodeBO.PropostaComissaoParcelamento).AddJoinCondition(propostaVenda.Joins(CodeBO.PropostaComissao),
-                                                                            PropostaComissao.Parameters.Num_pcs, dml.WhereParameter.Operand.Equal).JoinColumn = PropostaComissaoParcelamento.ColumnNames.NumPcs_pcp
+                                                                            PropostaComissao.Parameters.Num_pcs, WhereParameter.Operand.Equal).JoinColumn = PropostaComissaoParcelamento.ColumnNames.NumPcs_pcp
 
 
             ' Person and role are left-joined, so a commission without a registered payee or role
             ' still appears, with null "Nome" or "Cargo".
-            propostaVenda.Joins.Add(CodeBO.Pessoas, dml.JoinParameter.enumJoinType.LeftJoin)
+            propostaVenda.Joins.Add(CodeBO.Pessoas, JoinParameter.enumJoinType.LeftJoin)
             propostaVenda.Joins(CodeBO.Pessoas).AddJoinCondition(propostaVenda.Joins(CodeBO.PropostaComissao),
-                PropostaComissao.Parameters.CodPes_pcs, dml.WhereParameter.Operand.Equal).JoinColumn = Pessoas.ColumnNames.Cod_pes
+                PropostaComissao.Parameters.CodPes_pcs, WhereParameter.Operand.Equal).JoinColumn = Pessoas.ColumnNames.Cod_pes
 
-            propostaVenda.Joins.Add(CodeBO.Cargos, dml.JoinParameter.enumJoinType.LeftJoin)
+            propostaVenda.Joins.Add(CodeBO.Cargos, JoinParameter.enumJoinType.LeftJoin)
             propostaVenda.Joins(CodeBO.Cargos).AddJoinCondition(propostaVenda.Joins(CodeBO.PropostaComissao),
-            PropostaComissao.Parameters.CodCad_pcs, dml.WhereParameter.Operand.Equal).JoinColumn = Cargos.ColumnNames.Cod_cad
+            PropostaComissao.Parameters.CodCad_pcs, WhereParameter.Operand.Equal).JoinColumn = Cargos.ColumnNames.Cod_cad
 
             propostaVenda.Where.Empresa_pven.Value = codEmpresa
             propostaVenda.Where.Obra_pven.Value = codObra
@@ -190,7 +190,7 @@ Partial Public Class GerAssistenteDocumentos
             propostaVenda.Query.AddGroupBy(Pessoas.ColumnNames.Nome_pes)
             propostaVenda.Query.AddGroupBy(Cargos.ColumnNames.Descr_cad)
 
-            propostaVenda.Query.Load(dml.WhereParameter.Conj.And)
+            propostaVenda.Query.Load(WhereParameter.Conj.And)
 
             Return propostaVenda
 
@@ -229,18 +229,18 @@ Partial Public Class GerAssistenteDocumentos
             propostaParc.Query.AddResultColumn(PropostaParcela.ColumnNames.TotParcGrupo_ppar, "Tot. Grupo")
 
             ' Inner joins drop installments whose type or due-date type has no matching row.
-            propostaParc.Joins.Add(CodeBO.Parcelas, dml.JoinParameter.enumJoinType.InnerJoin)
+            propostaParc.Joins.Add(CodeBO.Parcelas, JoinParameter.enumJoinType.InnerJoin)
             propostaParc.Joins(CodeBO.Parcelas).Tipo_pPar.JoinColumn = Parcelas.ColumnNames.Tipo_par
 
-            propostaParc.Joins.Add(CodeBO.TipoVenc, dml.JoinParameter.enumJoinType.InnerJoin)
+            propostaParc.Joins.Add(CodeBO.TipoVenc, JoinParameter.enumJoinType.InnerJoin)
             propostaParc.Joins(CodeBO.TipoVenc).CodTv_ppar.JoinColumn = TipoVenc.ColumnNames.Cod_tv
 
             ' Installments of type 1 are excluded from the detailed schedule.
-            propostaParc.Where.Tipo_pPar.Operator = dml.WhereParameter.Operand.NotEqual
+            propostaParc.Where.Tipo_pPar.Operator = WhereParameter.Operand.NotEqual
             propostaParc.Where.Tipo_pPar.Value = 1
 
             propostaParc.Where.NumProp_ppar.Value = numProposta
-            propostaParc.Query.Load(dml.WhereParameter.Conj.And)
+            propostaParc.Query.Load(WhereParameter.Conj.And)
 
             Return propostaParc
 
@@ -266,14 +266,14 @@ Partial Public Class GerAssistenteDocumentos
             propostaItens.Query.AddResultColumn(PropostaItens.ColumnNames.Empresa_pit, "Empresa_itv")
             propostaItens.Query.AddResultColumn(Empresas.ColumnNames.Desc_emp)
 
-            propostaItens.Joins.Add(CodeBO.Empresas, dml.JoinParameter.enumJoinType.InnerJoin)
+            propostaItens.Joins.Add(CodeBO.Empresas, JoinParameter.enumJoinType.InnerJoin)
             propostaItens.Joins(CodeBO.Empresas).Empresa_pit.JoinColumn = Empresas.ColumnNames.Codigo_emp
 
-            propostaItens.Joins.Add(CodeBO.PrdSrv, dml.JoinParameter.enumJoinType.InnerJoin)
+            propostaItens.Joins.Add(CodeBO.PrdSrv, JoinParameter.enumJoinType.InnerJoin)
             propostaItens.Joins(CodeBO.PrdSrv).Prod_pit.JoinColumn = PrdSrv.ColumnNames.NumProd_psc
             propostaItens.Where.NumProp_pit.Value = numProposta
 
-            propostaItens.Query.Load(dml.WhereParameter.Conj.And)
+            propostaItens.Query.Load(WhereParameter.Conj.And)
 
             ' One array row per item, four columns: product, product description, Personal, and
             ' contract message. With no items the upper bound is -1, giving an array with zero

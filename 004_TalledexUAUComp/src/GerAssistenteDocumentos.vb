@@ -28,9 +28,9 @@ Partial Public Class GerAssistenteDocumentos
             ' or depositaries.
             clsPessoas.Query.AddResultColumn(Pessoas.ColumnNames.Cod_pes, "Cliente_Ven")
             clsPessoas.Query.AddResultColumn(Pessoas.ColumnNames.Tipo_pes)
-            clsPessoas.Query.AddResultColumn(Pessoas.ColumnNames.PorcDeposito_Und)
-            clsPessoas.Query.AddResultColumn(Pessoas.ColumnNames.NumPer_und)
-            clsPessoas.Query.AddResultColumn(Pessoas.ColumnNames.TipoRepasse_und)
+            clsPessoas.Query.AddResultColumn(UnidadeDepositario.ColumnNames.PorcDeposito_Und)
+            clsPessoas.Query.AddResultColumn(UnidadeDepositario.ColumnNames.NumPer_und)
+            clsPessoas.Query.AddResultColumn(UnidadeDepositario.ColumnNames.TipoRepasse_und)
 
             ' Both joins are inner, so a person appears only if they have a depositary row that
             ' matches an item of this proposal. A proposal without depositaries yields an empty
@@ -106,9 +106,9 @@ Partial Public Class GerAssistenteDocumentos
 
             clsPessoas.Query.AddResultColumn(Pessoas.ColumnNames.Cod_pes, "Cliente_Ven")
             clsPessoas.Query.AddResultColumn(Pessoas.ColumnNames.Tipo_pes)
-            clsPessoas.Query.AddResultColumn(Pessoas.ColumnNames.PorcDeposito_Und)
-            clsPessoas.Query.AddResultColumn(Pessoas.ColumnNames.NumPer_und)
-            clsPessoas.Query.AddResultColumn(Pessoas.ColumnNames.TipoRepasse_und)
+            clsPessoas.Query.AddResultColumn(UnidadeDepositario.ColumnNames.PorcDeposito_Und)
+            clsPessoas.Query.AddResultColumn(UnidadeDepositario.ColumnNames.NumPer_und)
+            clsPessoas.Query.AddResultColumn(UnidadeDepositario.ColumnNames.TipoRepasse_und)
 
             clsPessoas.Joins.Add(Pessoas.JoinClasses.UnidadeDepositario, JoinParameter.enumJoinType.Inner)
             clsPessoas.Joins(Pessoas.JoinClasses.UnidadeDepositario).Cod_pes.JoinColumn = UnidadeDepositario.ColumnNames.CodPes_und
@@ -174,8 +174,8 @@ Partial Public Class GerAssistenteDocumentos
 
             clsPessoas.Query.AddResultColumn(Pessoas.ColumnNames.Cod_pes, "Cliente_Ven")
             clsPessoas.Query.AddResultColumn(Pessoas.ColumnNames.Tipo_pes)
-            clsPessoas.Query.AddResultColumn(Pessoas.ColumnNames.PorcImovel_unp)
-            clsPessoas.Query.AddResultColumn(Pessoas.ColumnNames.NumPer_unp)
+            clsPessoas.Query.AddResultColumn(UnidadeProprietario.ColumnNames.PorcImovel_unp)
+            clsPessoas.Query.AddResultColumn(UnidadeProprietario.ColumnNames.NumPer_unp)
 
             clsPessoas.Joins.Add(Pessoas.JoinClasses.UnidadeProprietario, JoinParameter.enumJoinType.Inner)
             clsPessoas.Joins(Pessoas.JoinClasses.UnidadeProprietario).Cod_pes.JoinColumn = UnidadeProprietario.ColumnNames.CodPes_unp
@@ -233,8 +233,8 @@ Partial Public Class GerAssistenteDocumentos
 
             clsPessoas.Query.AddResultColumn(Pessoas.ColumnNames.Cod_pes, "Cliente_Ven")
             clsPessoas.Query.AddResultColumn(Pessoas.ColumnNames.Tipo_pes)
-            clsPessoas.Query.AddResultColumn(Pessoas.ColumnNames.PorcImovel_unp)
-            clsPessoas.Query.AddResultColumn(Pessoas.ColumnNames.NumPer_unp)
+            clsPessoas.Query.AddResultColumn(UnidadeProprietario.ColumnNames.PorcImovel_unp)
+            clsPessoas.Query.AddResultColumn(UnidadeProprietario.ColumnNames.NumPer_unp)
 
             clsPessoas.Joins.Add(Pessoas.JoinClasses.UnidadeProprietario, JoinParameter.enumJoinType.Inner)
             clsPessoas.Joins(Pessoas.JoinClasses.UnidadeProprietario).Cod_pes.JoinColumn = UnidadeProprietario.ColumnNames.CodPes_unp
@@ -339,8 +339,8 @@ Partial Public Class GerAssistenteDocumentos
 
             ' The inner join supplies the seller's Tipo_pes. A proposal whose seller has no person
             ' row produces an empty result.
-            clsPropVend.Joins.Add(PropostaVenda.JoinClasses.Pessoas, JoinParameter.enumJoinType.Inner)
-            clsPropVend.Joins(PropostaVenda.JoinClasses.Pessoas).CodPesVendedor_pven.JoinColumn = Pessoas.ColumnNames.Cod_pes
+            clsPropVend.Joins.Add(PropostaVenda.JoinAliases.Pessoas, JoinParameter.enumJoinType.Inner)
+            clsPropVend.Joins(PropostaVenda.JoinAliases.Pessoas).CodPesVendedor_pven.JoinColumn = Pessoas.ColumnNames.Cod_pes
 
             clsPropVend.Where.NumProp_pven.Value = numProposta
 

@@ -48,7 +48,7 @@ Public Class GerCategoriaEquipamento
 
             With categoriaEquipamento
                 'Ordenação dos dados
-                .Query.AddOrderBy(CategoriaEquipamentoColumns.Codigo_CatEqu, WhereParameter.Dir.ASC)
+                .Query.AddOrderBy(CategoriaEquipamento.ColumnNames.Codigo_CatEqu, WhereParameter.Dir.ASC)
                 .Query.Load()
 
                 categoriaEquipamentoDados = categoriaEquipamento

@@ -456,11 +456,11 @@ Public Class GerCondicaoAmbientalTrabalho
         Dim objCalculoFolha As New GerCalculoFolha
         Dim objAnexo As New GerAnexo
         Dim de As New Dictionary(Of String, String) From {
-            {Repositorio.CondicaoAmbientalTrabalhoInfo.ColumnNames.NumGExp_cAmbTrab, "Grupo de exposição"},
-            {Repositorio.CondicaoAmbientalTrabalhoInfo.ColumnNames.NumCapRH_cAmbTrab, "Funcionário"},
-            {Repositorio.CondicaoAmbientalTrabalhoInfo.ColumnNames.DataInicio_cAmbTrab, "Data de início"},
-            {Repositorio.CondicaoAmbientalTrabalhoInfo.ColumnNames.DescrAtivDes_cAmbTrab, "Descrição"},
-            {Repositorio.CondicaoAmbientalTrabalhoInfo.ColumnNames.TipoEstabAmb_cAmbTrab, "Tipo de estabelecimento"}}
+            {Repositorio.CondicaoAmbientalTrabalho.ColumnNames.NumGExp_cAmbTrab, "Grupo de exposição"},
+            {Repositorio.CondicaoAmbientalTrabalho.ColumnNames.NumCapRH_cAmbTrab, "Funcionário"},
+            {Repositorio.CondicaoAmbientalTrabalho.ColumnNames.DataInicio_cAmbTrab, "Data de início"},
+            {Repositorio.CondicaoAmbientalTrabalho.ColumnNames.DescrAtivDes_cAmbTrab, "Descrição"},
+            {Repositorio.CondicaoAmbientalTrabalho.ColumnNames.TipoEstabAmb_cAmbTrab, "Tipo de estabelecimento"}}
 
         Try
             ' Compared fields are NumGExp, NumCapRH, DataInicio, DescrAtivDes and TipoEstabAmb.

@@ -1704,6 +1704,16 @@ ORDER BY Empresas.Codigo_emp"
 
 #Region "CONSULTAR LANCAMENTOS GERADOS PELO FATO CONTÁBIL"
 
+    ''' <summary>Kind of accounting process of a generated entry (bytTipoProcLanc).</summary>
+    Public Enum EnumTipoLancamentoContabil As Byte
+        ApuracaoIRPJCSLL = 0
+    End Enum
+
+    ''' <summary>Screen a query is called from (bytOrigemChamada).</summary>
+    Public Enum EnumTela As Byte
+        Exportacao = 0
+    End Enum
+
     Public Function ConsultarFatoGeradorLancContabil2(bytTipoProcLanc As Byte,
                                                       dblNumLanc As Double,
                                                       intEmpresaLanc As Integer,

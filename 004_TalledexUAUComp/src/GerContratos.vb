@@ -16,6 +16,16 @@ Public Class GerContratos
     End Function
 
     ''' <summary>
+    ''' Every contract with its company: Codigo_emp, Desc_emp, Cod_cont and Objeto_cont.
+    ''' </summary>
+    Public Function ConsultarContratoComEmpresas() As Contratos
+        Dim objContratos As New Contratos
+        objContratos.LoadFromSql("SELECT Empresas.Codigo_emp, Empresas.Desc_emp, Contratos.Cod_cont, Contratos.Objeto_cont FROM Contratos " &
+                                 "INNER JOIN Empresas ON Codigo_emp = Empresa_cont")
+        Return objContratos
+    End Function
+
+    ''' <summary>
     ''' Kind of an addition or discount on a process (0 addition, 1 discount).
     ''' </summary>
     Public Enum TipoAcresDesc

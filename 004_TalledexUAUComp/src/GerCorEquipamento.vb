@@ -49,7 +49,7 @@ Public Class GerCorEquipamento
 
             With corEquipamento
                 'Ordenação dos dados
-                .Query.AddOrderBy(CorEquipamentoColumns.Codigo_CorEqu, WhereParameter.Dir.ASC)
+                .Query.AddOrderBy(CorEquipamento.ColumnNames.Codigo_CorEqu, WhereParameter.Dir.ASC)
                 .Query.Load()
 
                 corEquipamentoDados = corEquipamento
@@ -81,7 +81,7 @@ Public Class GerCorEquipamento
                 .Where.DescCor_CorEqu.Value = "%" & Descricao & "%"
 
                 'Ordenação dos dados
-                .Query.AddOrderBy(CorEquipamentoColumns.Codigo_CorEqu, WhereParameter.Dir.ASC)
+                .Query.AddOrderBy(CorEquipamento.ColumnNames.Codigo_CorEqu, WhereParameter.Dir.ASC)
 
                 'Chamada do Método de carga do Business
                 .Query.Load()

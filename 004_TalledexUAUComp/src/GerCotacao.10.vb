@@ -38,18 +38,18 @@ Partial Public Class GerCotacao
                    ' DISTINCT makes an input that sits on several item lines count once.
                    .Query.AddResultExpression("COUNT( distinct CodIns_item) as QuantidadeItens")
                    .Joins.Add("ItensCotacao", Wbase.JoinParameter.enumJoinType.innerJoin)
-                   .Joins("ItensCotacao").Empresa_cot.JoinColumn = ItensCotacao._Empresa_item
-                   .Joins("ItensCotacao").Num_cot.JoinColumn = ItensCotacao._NumCot_item
+                   .Joins("ItensCotacao").Empresa_cot.JoinColumn = ItensCotacao.ColumnNames.Empresa_item
+                   .Joins("ItensCotacao").Num_cot.JoinColumn = ItensCotacao.ColumnNames.NumCot_item
 
                    .Joins.Add("CotacaoForn", Wbase.JoinParameter.enumJoinType.innerJoin)
-                   .Joins("CotacaoForn").Empresa_cot.JoinColumn = CotacaoForn._Empresa_cotForn
-                   .Joins("CotacaoForn").Num_cot.JoinColumn = CotacaoForn._NumCot_cotForn
+                   .Joins("CotacaoForn").Empresa_cot.JoinColumn = CotacaoForn.ColumnNames.Empresa_cotForn
+                   .Joins("CotacaoForn").Num_cot.JoinColumn = CotacaoForn.ColumnNames.NumCot_cotForn
 
                    .Joins.Add("Empresas", Wbase.JoinParameter.enumJoinType.innerJoin)
-                   .Joins("Empresas").Empresa_cot.JoinColumn = Empresa._Codigo_emp
+                   .Joins("Empresas").Empresa_cot.JoinColumn = Empresas.ColumnNames.Codigo_emp
 
                    .Joins.Add("Usuarios", Wbase.JoinParameter.enumJoinType.innerJoin)
-                   .Joins("Usuarios").Cotador_cot.JoinColumn = Usuario._Login_usr
+                   .Joins("Usuarios").Cotador_cot.JoinColumn = Usuarios.ColumnNames.Login_usr
 
 
                    Dim whItensCotacao As New ItensCotacao

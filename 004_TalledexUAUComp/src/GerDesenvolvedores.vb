@@ -29,7 +29,7 @@ Public Class GerDesenvolvedores : Implements IDisposable
             Dim data = dataAtivacao.ToString("ddMMyyyy")
 
             Dim chaveConcatenada = String.Concat(cliente, desenvolvedor, ambienteTexto, data)
-            strChave = Utils.Criptografia.CriptografaSenhaUAU(chaveConcatenada)
+            strChave = UAU.Utils.Criptografia.CriptografaSenhaUAU(chaveConcatenada)
         Catch ex As Exception
             Throw
         End Try

@@ -79,7 +79,7 @@ Partial Public Class GerEmprestimoFunc
 
             Do While Not repEmprestimoFunc.DefaultView.EOF
 
-                If Not infoEmprestimo.IsColumnNull(infoEmprestimo.Columns.CodProvDescAcresc_timo) Then
+                If Not infoEmprestimo.IsColumnNull(infoEmprestimo.ColumnNames.CodProvDescAcresc_timo) Then
                     If repEmprestimoFunc.DefaultView.Fields("CodProvDescAcresc_timo").Value = repEmprestimoFunc.DefaultView.Fields("CodProvDesc_MovF").Value Then
                         vlrPagamento += repEmprestimoFunc.DefaultView.Fields("Valor_MovF").Value
                     End If
@@ -351,7 +351,7 @@ Partial Public Class GerEmprestimoFunc
                 End If
 
                 ' The interest rubrica is validated only when it is set and positive.
-                If Not .IsColumnNull(.Columns.CodProvDescAcresc_timo) AndAlso .CodProvDescAcresc_timo > 0 Then
+                If Not .IsColumnNull(.ColumnNames.CodProvDescAcresc_timo) AndAlso .CodProvDescAcresc_timo > 0 Then
                     If Not genProvDesc.ValidaProvDescPorCodigoPorEmpresaPorNumeroCapRH(.CodProvDescAcresc_timo, empresa, .NumCapRH_timo) Then
                         resultadoExec.AddMensagem(String.Format(MSG_07, .CodProvDescAcresc_timo, empresa, repCapacitacao.CodPes_CapRH))
                         resultadoExec.Sucesso = False
@@ -398,9 +398,9 @@ Partial Public Class GerEmprestimoFunc
 
                     ' This blocks any change to the interest rubrica: adding it, removing it, or
                     ' replacing it with another code.
-                    If (.IsColumnNull(.Columns.CodProvDescAcresc_timo) And Not infoEmprestimoOrig.IsColumnNull(infoEmprestimoOrig.Columns.CodProvDescAcresc_timo)) OrElse
-                       (Not .IsColumnNull(.Columns.CodProvDescAcresc_timo) And infoEmprestimoOrig.IsColumnNull(infoEmprestimoOrig.Columns.CodProvDescAcresc_timo)) OrElse
-                       ((Not .IsColumnNull(.Columns.CodProvDescAcresc_timo) And Not infoEmprestimoOrig.IsColumnNull(infoEmprestimoOrig.Columns.CodProvDescAcresc_timo)) AndAlso
+                    If (.IsColumnNull(.ColumnNames.CodProvDescAcresc_timo) And Not infoEmprestimoOrig.IsColumnNull(infoEmprestimoOrig.ColumnNames.CodProvDescAcresc_timo)) OrElse
+                       (Not .IsColumnNull(.ColumnNames.CodProvDescAcresc_timo) And infoEmprestimoOrig.IsColumnNull(infoEmprestimoOrig.ColumnNames.CodProvDescAcresc_timo)) OrElse
+                       ((Not .IsColumnNull(.ColumnNames.CodProvDescAcresc_timo) And Not infoEmprestimoOrig.IsColumnNull(infoEmprestimoOrig.ColumnNames.CodProvDescAcresc_timo)) AndAlso
                         .CodProvDescAcresc_timo <> infoEmprestimoOrig.CodProvDescAcresc_timo) Then
 
                         resultadoExec.AddMensagem(MSG_10)

@@ -35,11 +35,11 @@ Partial Public Class GerEmprestimoFunc
                 info = rst.GetInfoData
                 If mesPagamento <> mesPagamentoOriginal Then
                     AlterarMovFuncParcelaEmprestimo(numCapRH, numMovFunc, mesPagamento, rubricaEmprestimo, valor)
-                    GravarAnexoAlteracaoDataPagamentoParcela(numEmprestimo, numCapRH, rubricaEmprestimo, mesPagamentoOriginal, mesPagamento, numMovFunc)
+                    GravarAnexoAlteracaoDataPagamentoParcela(numEmprestimo, numCapRH, rubricaEmprestimo, mesPagamentoOriginal, mesPagamento, numMovFunc, False)
                     ' Consigned loans never have an interest movement moved here. Other loans move
                     ' it only when a surcharge rubric exists and an interest movement number was
                     ' given.
-                    If (info.Tipo_timo = EnTipoEmprestimo.eJuros Or info.Tipo_timo = EnTipoEmprestimo.eSemJuros) AndAlso Not info.IsColumnNull("CodProvDescAcresc_timo") AndAlso info.CodProvDescAcresc_timo > 0 AndAlso numMovFuncJuros > 0 Then
+                    If (info.Tipo_timo = EnTipoEmprestimo.Empresa Or info.Tipo_timo = EnTipoEmprestimo.Consignado) AndAlso Not info.IsColumnNull("CodProvDescAcresc_timo") AndAlso info.CodProvDescAcresc_timo > 0 AndAlso numMovFuncJuros > 0 Then
                         AlterarMovFuncParcelaEmprestimo(numCapRH, numMovFuncJuros, mesPagamento, rubricaEmprestimo, valor)
                         GravarAnexoAlteracaoDataPagamentoParcela(numEmprestimo, numCapRH, rubricaEmprestimo, mesPagamentoOriginal, mesPagamento, numMovFuncJuros, True)
                     End If

@@ -64,6 +64,14 @@ Partial Public Class GerEmprestimoFunc
         eConsignado = 2
     End Enum
 
+    ''' <summary>
+    ''' The C/D of the CredDeb columns, as the remuneration query returns them.
+    ''' </summary>
+    Private NotInheritable Class EnTipoCredDeb
+        Public Const clsCredito As String = "C"
+        Public Const clsDebito As String = "D"
+    End Class
+
     Private Class EmprestimoeConsignado
         Public Property NumCapRH As Integer
         Public Property NumMovFunc As Integer

@@ -274,7 +274,7 @@ Public Class GerEntidadesEducativas
             Dim cPermissao As New GerPermissoes
             Dim validarPermissao As New Seguranca.ValidadePermissao
             resultado.Sucesso = True
-            validarPermissao = cPermissao.UsuarioPossuiPermissao(usuario, Seguranca.IdItemMenu.GEEMP.ToString, tipoPermissao)
+            validarPermissao = cPermissao.UsuarioPossuiPermissao(usuario, ProgramasPermUAU.GEEMP.ToString, tipoPermissao)
             If Not validarPermissao.TemPermissao Then
                 resultado.AddMensagem(validarPermissao.MensValidacao)
                 resultado.Sucesso = False
@@ -372,7 +372,7 @@ Public Class GerEntidadesEducativas
             SQL.AppendLine("  FROM Pessoas ")
             ' The enums' numeric values are written into the SQL: legal persons only, excluding
             ' inactive ones.
-            SQL.AppendLine(String.Format("WHERE tipo_pes = {0} ", GerAssistenteDocumentos.TipoPes.Juridica.GetHashCode))
+            SQL.AppendLine(String.Format("WHERE tipo_pes = {0} ", GerPessoas.EnumTipoPessoa.Juridica.GetHashCode))
             SQL.AppendLine(String.Format("  AND AtInat_pes <> {0} ", EnumStatus.Inativos.GetHashCode))
             SQL.AppendLine("   AND cpf_pes IS NOT NULL ")
             ' Leaves out people already linked as an institution to this site, matching the

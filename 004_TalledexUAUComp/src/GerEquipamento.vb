@@ -325,7 +325,7 @@ Public Sub MontarRelacionamentos(ByVal repositorioPatrimonio As Patrimonio, Opti
       ' trailing comma. When it is False, the prefix is empty and the fixed column list still
       ' starts cleanly. The LocalArmazenamento column is not table-qualified, so its name must
       ' stay unique across the joined tables.
-      .Query.AddResultExpression($"{IIf(relacionarEquipamento, $"{_Equipamento.TableName}.*,", "")}{_InsumosGeral.TableName}.{_InsumosGeral.ColumnNames.Descr_ins},{_Empresas.TableName}.{_Empresas.ColumnNames.Desc_emp},{_Obras.TableName}.{_Obras.ColumnNames.descr_obr},{_LocalArmazenamento.ColumnNames.Descricao_LocArm},EstadoConservPat.{_EstadoConservPatrimonio.ColumnNames.Cod_EstCons},EstadoConservPat.{_EstadoConservPatrimonio.ColumnNames.Descricao_EstCons}")
+      .Query.AddResultExpression($"{IIf(relacionarEquipamento, $"{_Equipamento.TableName}.*,", "")}{_InsumosGeral.TableName}.{_InsumosGeral.ColumnNames.Descr_ins},{_Empresas.TableName}.{_Empresas.ColumnNames.Desc_emp},{_Obras.TableName}.{_Obras.ColumnNames.descr_obr},{_LocalArmazenamento.ColumnNames.Descricao_LocArm},EstadoConservPat.{_EstadoConservPat.ColumnNames.Cod_EstCons},EstadoConservPat.{_EstadoConservPat.ColumnNames.Descricao_EstCons}")
 
       If relacionarEquipamento Then
         .Joins.Add(_Equipamento.TableName)
@@ -352,7 +352,7 @@ Public Sub MontarRelacionamentos(ByVal repositorioPatrimonio As Patrimonio, Opti
       ' The alias "EstadoConservPat" must match the prefix used in the result expression
       ' above.
       .Joins.Add("EstadoConservPat", JoinParameter.enumJoinType.LeftOuterJoin)
-      .Joins("EstadoConservPat").CodEstCons_Pat.JoinColumn = _EstadoConservPatrimonio.ColumnNames.Cod_EstCons
+      .Joins("EstadoConservPat").CodEstCons_Pat.JoinColumn = _EstadoConservPat.ColumnNames.Cod_EstCons
     End With
   Catch ex As Exception
     Throw
@@ -762,7 +762,7 @@ Public Function VincularArquivosAoEquipamentoUAUWeb(ByVal arquivo() As Byte, ByV
     ' stored. For example, root "R\" and saved "R\a.jpg" become "a.jpg".
     arquivoGravado = Replace(arquivoGravado, caminhoArquivo, String.Empty)
 
-    Return objAnexo.GravarCaminhoArqVinculado(folderName, arquivoGravado, usuario)
+    Return objAnexo.GravarCaminhoArqVinculado(folderName, arquivoGravado, usuario, 0)
   Catch ex As Exception
     Throw ex
   Finally

@@ -230,10 +230,10 @@ Public Class GerEquipamentoProtecao : Implements IDisposable
                     resultadoExecucao.Sucesso = False
                 End If
 
-                If infoEqProtecao.IsColumnNull(Repositorio.EquipamentoProtecaoInfo.ColumnNames.CertAprov_ep) Then infoEqProtecao.SetColumnNull(Repositorio.EquipamentoProtecaoInfo.ColumnNames.CertAprov_ep)
-                If infoEqProtecao.IsColumnNull(Repositorio.EquipamentoProtecaoInfo.ColumnNames.CertRegFab_ep) Then infoEqProtecao.SetColumnNull(Repositorio.EquipamentoProtecaoInfo.ColumnNames.CertRegFab_ep)
-                If infoEqProtecao.IsColumnNull(Repositorio.EquipamentoProtecaoInfo.ColumnNames.Observacao_ep) Then infoEqProtecao.SetColumnNull(Repositorio.EquipamentoProtecaoInfo.ColumnNames.Observacao_ep)
-                If infoEqProtecao.IsColumnNull(Repositorio.EquipamentoProtecaoInfo.ColumnNames.Validade_ep) Then infoEqProtecao.SetColumnNull(Repositorio.EquipamentoProtecaoInfo.ColumnNames.Validade_ep)
+                If infoEqProtecao.IsColumnNull(Repositorio.EquipamentoProtecao.ColumnNames.CertAprov_ep) Then infoEqProtecao.SetColumnNull(Repositorio.EquipamentoProtecao.ColumnNames.CertAprov_ep)
+                If infoEqProtecao.IsColumnNull(Repositorio.EquipamentoProtecao.ColumnNames.CertRegFab_ep) Then infoEqProtecao.SetColumnNull(Repositorio.EquipamentoProtecao.ColumnNames.CertRegFab_ep)
+                If infoEqProtecao.IsColumnNull(Repositorio.EquipamentoProtecao.ColumnNames.Observacao_ep) Then infoEqProtecao.SetColumnNull(Repositorio.EquipamentoProtecao.ColumnNames.Observacao_ep)
+                If infoEqProtecao.IsColumnNull(Repositorio.EquipamentoProtecao.ColumnNames.Validade_ep) Then infoEqProtecao.SetColumnNull(Repositorio.EquipamentoProtecao.ColumnNames.Validade_ep)
             End With
 
             If resultadoExecucao.Sucesso Then

@@ -147,6 +147,11 @@ Partial Public Class GerFinanceiro
         End Try
     End Function
 
+    ''' <summary>Padrao_pcb of a person's bank account: 1 marks the default account.</summary>
+    Public Enum ConsultaBancoPadrao As Byte
+        Sim = 1
+    End Enum
+
     ''' <summary>
     ''' Output parameters are cleared first, so every early exit leaves empty strings and 0. A
     ''' form and type are set only when the default emission is "Débito eletrônico" (compared

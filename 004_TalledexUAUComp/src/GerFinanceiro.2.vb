@@ -197,7 +197,7 @@ Partial Public Class GerFinanceiro
 
             valfer = cadObra.ConsultarObraChave(CShort(empresa), obra).ValidaFeriado_Obr + 1
 
-            resultado = verFinanceiro.FechouCaixaContabil(dataProrrogAlterada, 5, empresa, dataProrrogAlterada, , Dbl(entitParcela.GetColumn("BanContParc_proc")), entitParcela.GetColumn("Conta_Proc") & "")
+            resultado = verFinanceiro.FechouCaixaContabil(dataProrrogAlterada, 5, empresa, dataProrrogAlterada, 0, Dbl(entitParcela.GetColumn("BanContParc_proc")), entitParcela.GetColumn("Conta_Proc") & "")
             If Not resultado.Sucesso Then
                 Return resultado
             End If

@@ -16,6 +16,14 @@ Public Class GerFuncao
     ''' </summary>
     Protected Const Separador As String = "|"
 
+    ''' <summary>
+    ''' Status filter of ConsultarFuncoesGeral: AtInat_Func 0 active, 1 inactive; TodosStatus
+    ''' leaves the filter out.
+    ''' </summary>
+    Public Enum EnumStatusFuncao As Byte
+        TodosStatus = 2
+    End Enum
+
 #Region "Campos Privados"
     Private _listaFuncoes As List(Of FuncaoInfo)
     Private _listaEmpresas As List(Of EmpresasInfo)
@@ -40,32 +48,32 @@ Public Class GerFuncao
             With funcao
                 ' Num_Func is returned twice, once under the alias CodigoReg. Readers of that
                 ' alias depend on this line.
-                .Query.AddResultColumn(Data.FuncaoColumn.Num_Func, "CodigoReg")
-                .Query.AddResultColumn(Data.FuncaoColumn.Num_Func)
-                .Query.AddResultColumn(Data.FuncaoColumn.Descricao_Func)
-                .Query.AddResultColumn(Data.FuncaoColumn.CodCbo_Func)
-                .Query.AddResultColumn(Data.FuncaoColumn.CodIRRF_Func)
-                .Query.AddResultColumn(Data.FuncaoColumn.Gerencia_Func)
-                .Query.AddResultColumn(Data.FuncaoColumn.PorcSat_Func)
-                .Query.AddResultColumn(Data.FuncaoColumn.Anexos_Func)
-                .Query.AddResultColumn(Data.FuncaoColumn.SalBase_Func)
-                .Query.AddResultColumn(Data.FuncaoColumn.UsrCad_Func)
-                .Query.AddResultColumn(Data.FuncaoColumn.DataCad_Func)
-                .Query.AddResultColumn(Data.FuncaoColumn.UsrAlt_Func)
-                .Query.AddResultColumn(Data.FuncaoColumn.DataAlt_Func)
-                .Query.AddResultColumn(Data.FuncaoColumn.AtInat_Func)
-                .Query.AddResultColumn(Data.CargoCBOColumn.Codigo_Cbo)
-                .Query.AddResultColumn(Data.CargoCBOColumn.Descricao_Cbo)
-                .Query.AddResultColumn(Data.CodIRRFColumn.Cod_IRRF)
-                .Query.AddResultColumn(Data.CodIRRFColumn.Descricao_IRRF)
+                .Query.AddResultColumn(Funcao.ColumnNames.Num_Func, "CodigoReg")
+                .Query.AddResultColumn(Funcao.ColumnNames.Num_Func)
+                .Query.AddResultColumn(Funcao.ColumnNames.Descricao_Func)
+                .Query.AddResultColumn(Funcao.ColumnNames.CodCbo_Func)
+                .Query.AddResultColumn(Funcao.ColumnNames.CodIRRF_Func)
+                .Query.AddResultColumn(Funcao.ColumnNames.Gerencia_Func)
+                .Query.AddResultColumn(Funcao.ColumnNames.PorcSat_Func)
+                .Query.AddResultColumn(Funcao.ColumnNames.Anexos_Func)
+                .Query.AddResultColumn(Funcao.ColumnNames.SalBase_Func)
+                .Query.AddResultColumn(Funcao.ColumnNames.UsrCad_Func)
+                .Query.AddResultColumn(Funcao.ColumnNames.DataCad_Func)
+                .Query.AddResultColumn(Funcao.ColumnNames.UsrAlt_Func)
+                .Query.AddResultColumn(Funcao.ColumnNames.DataAlt_Func)
+                .Query.AddResultColumn(Funcao.ColumnNames.AtInat_Func)
+                .Query.AddResultColumn(CargoCBO.ColumnNames.Codigo_Cbo)
+                .Query.AddResultColumn(CargoCBO.ColumnNames.Descricao_Cbo)
+                .Query.AddResultColumn(CodIRRF.ColumnNames.Cod_IRRF)
+                .Query.AddResultColumn(CodIRRF.ColumnNames.Descricao_IRRF)
 
                 ' These are left joins, so positions with no CBO or IRRF code still appear, with
                 ' the joined columns null.
-                .Joins.Add(Data.FuncaoMetadata.JoinCargoCBO, JoinParameter.enumJoinType.LeftJoin)
-                .Joins(Data.FuncaoMetadata.JoinCargoCBO).CodCbo_Func.JoinColumn = Data.CargoCBOColumn.Codigo_Cbo
+                .Joins.Add("CargoCBO", JoinParameter.enumJoinType.LeftJoin)
+                .Joins("CargoCBO").CodCbo_Func.JoinColumn = CargoCBO.ColumnNames.Codigo_Cbo
 
-                .Joins.Add(Data.FuncaoMetadata.JoinCodIRRF, JoinParameter.enumJoinType.LeftJoin)
-                .Joins(Data.FuncaoMetadata.JoinCodIRRF).CodIRRF_Func.JoinColumn = Data.CodIRRFColumn.Cod_IRRF
+                .Joins.Add("CodIRRF", JoinParameter.enumJoinType.LeftJoin)
+                .Joins("CodIRRF").CodIRRF_Func.JoinColumn = CodIRRF.ColumnNames.Cod_IRRF
 
                 If retornoVazio Then
                     .Where.Num_Func.Value = -1
@@ -75,7 +83,7 @@ Public Class GerFuncao
                     End If
 
                 End If
-                .Query.AddOrderBy(Data.FuncaoColumn.Num_Func, WhereParameter.Dir.ASC)
+                .Query.AddOrderBy(Funcao.ColumnNames.Num_Func, WhereParameter.Dir.ASC)
                 .Query.Load()
             End With
             Return funcao
@@ -93,29 +101,29 @@ Public Class GerFuncao
     Private Function MontaConsultaFuncaoEmpresa() As FuncaoEmpresa
         Dim funcEmpresa As New FuncaoEmpresa
         With funcEmpresa
-            .Query.AddResultColumn(Data.EmpresasColumn.Codigo_emp)
-            .Query.AddResultColumn(Data.EmpresasColumn.Desc_emp)
-            .Query.AddResultColumn(Data.FuncaoEmpresaColumn.NumFunc_FunEmp)
-            .Query.AddResultColumn(Data.FuncaoEmpresaColumn.CodEmp_FunEmp)
-            .Query.AddResultColumn(Data.FuncaoEmpresaColumn.Descricao_FunEmp)
-            .Query.AddResultColumn(Data.FuncaoEmpresaColumn.DataInicio_FunEmp)
-            .Query.AddResultColumn(Data.FuncaoEmpresaColumn.DataTermino_FunEmp)
-            .Query.AddResultColumn(Data.FuncaoEmpresaColumn.CodCbo_FunEmp)
-            .Query.AddResultColumn(Data.FuncaoEmpresaColumn.AtInat_FunEmp)
-            .Query.AddResultColumn(Data.FuncaoEmpresaColumn.UsrAlt_FunEmp)
-            .Query.AddResultColumn(Data.FuncaoEmpresaColumn.DataAlt_FunEmp)
-            .Query.AddResultColumn(Data.FuncaoEmpresaColumn.Anexos_FunEmp)
-            .Query.AddResultColumn(Data.CargoCBOColumn.Codigo_Cbo)
-            .Query.AddResultColumn(Data.CargoCBOColumn.Descricao_Cbo)
+            .Query.AddResultColumn(Empresas.ColumnNames.Codigo_emp)
+            .Query.AddResultColumn(Empresas.ColumnNames.Desc_emp)
+            .Query.AddResultColumn(FuncaoEmpresa.ColumnNames.NumFunc_FunEmp)
+            .Query.AddResultColumn(FuncaoEmpresa.ColumnNames.CodEmp_FunEmp)
+            .Query.AddResultColumn(FuncaoEmpresa.ColumnNames.Descricao_FunEmp)
+            .Query.AddResultColumn(FuncaoEmpresa.ColumnNames.DataInicio_FunEmp)
+            .Query.AddResultColumn(FuncaoEmpresa.ColumnNames.DataTermino_FunEmp)
+            .Query.AddResultColumn(FuncaoEmpresa.ColumnNames.CodCbo_FunEmp)
+            .Query.AddResultColumn(FuncaoEmpresa.ColumnNames.AtInat_FunEmp)
+            .Query.AddResultColumn(FuncaoEmpresa.ColumnNames.UsrAlt_FunEmp)
+            .Query.AddResultColumn(FuncaoEmpresa.ColumnNames.DataAlt_FunEmp)
+            .Query.AddResultColumn(FuncaoEmpresa.ColumnNames.Anexos_FunEmp)
+            .Query.AddResultColumn(CargoCBO.ColumnNames.Codigo_Cbo)
+            .Query.AddResultColumn(CargoCBO.ColumnNames.Descricao_Cbo)
 
-            .Joins.Add(Data.FuncaoEmpresaMetadata.JoinFuncao, JoinParameter.enumJoinType.InnerJoin)
-            .Joins(Data.FuncaoEmpresaMetadata.JoinFuncao).NumFunc_FunEmp.JoinColumn = Data.FuncaoColumn.Num_Func
+            .Joins.Add("Funcao", JoinParameter.enumJoinType.InnerJoin)
+            .Joins("Funcao").NumFunc_FunEmp.JoinColumn = Funcao.ColumnNames.Num_Func
 
-            .Joins.Add(Data.FuncaoEmpresaMetadata.JoinEmpresas, JoinParameter.enumJoinType.InnerJoin)
-            .Joins(Data.FuncaoEmpresaMetadata.JoinEmpresas).CodEmp_FunEmp.JoinColumn = Data.EmpresasColumn.Codigo_emp
+            .Joins.Add("Empresas", JoinParameter.enumJoinType.InnerJoin)
+            .Joins("Empresas").CodEmp_FunEmp.JoinColumn = Empresas.ColumnNames.Codigo_emp
 
-            .Joins.Add(Data.FuncaoEmpresaMetadata.JoinCargoCBO, JoinParameter.enumJoinType.LeftJoin)
-            .Joins(Data.FuncaoEmpresaMetadata.JoinCargoCBO).CodCbo_FunEmp.JoinColumn = Data.CargoCBOColumn.Codigo_Cbo
+            .Joins.Add("CargoCBO", JoinParameter.enumJoinType.LeftJoin)
+            .Joins("CargoCBO").CodCbo_FunEmp.JoinColumn = CargoCBO.ColumnNames.Codigo_Cbo
 
         End With
         Return funcEmpresa
@@ -126,7 +134,7 @@ Public Class GerFuncao
         funcEmpresa = MontaConsultaFuncaoEmpresa()
         Try
             With funcEmpresa
-                .Query.AddOrderBy(FuncaoEmpresaColumn.CodEmp_FunEmp, WhereParameter.Dir.ASC)
+                .Query.AddOrderBy(FuncaoEmpresa.ColumnNames.CodEmp_FunEmp, WhereParameter.Dir.ASC)
                 .Query.Load()
             End With
             Return funcEmpresa
@@ -146,7 +154,7 @@ Public Class GerFuncao
                 .Where.CodEmp_FunEmp.Operator = WhereParameter.Operand.Equal
                 .Where.CodEmp_FunEmp.Value = codigoEmpresa
 
-                .Query.AddOrderBy(FuncaoEmpresaColumn.CodEmp_FunEmp, WhereParameter.Dir.ASC)
+                .Query.AddOrderBy(FuncaoEmpresa.ColumnNames.CodEmp_FunEmp, WhereParameter.Dir.ASC)
                 .Query.Load()
             End With
             Return funcEmpresa
@@ -166,7 +174,7 @@ Public Class GerFuncao
             With funcEmpresa
                 .Where.NumFunc_FunEmp.Value = codigoFuncao
 
-                .Query.AddOrderBy(FuncaoEmpresaColumn.CodEmp_FunEmp, WhereParameter.Dir.ASC)
+                .Query.AddOrderBy(FuncaoEmpresa.ColumnNames.CodEmp_FunEmp, WhereParameter.Dir.ASC)
                 .Query.Load()
             End With
             Return funcEmpresa
@@ -233,7 +241,7 @@ Public Class GerFuncao
         Try
             Dim resultadoExecucao As New ResultadoExecucao
             Dim funcao As New Funcao
-            infoFuncao.AtInat_Func = eAtivoInativo.Inativo
+            infoFuncao.AtInat_Func = enumAtInat.Inativo
             With funcao
                 .Alter(infoFuncao)
                 resultadoExecucao.Sucesso = True
@@ -314,7 +322,7 @@ Public Class GerFuncao
 
                 End If
 
-                If .IsColumnNull(FuncaoEmpresaColumn.CodEmp_FunEmp) Then
+                If .IsColumnNull(FuncaoEmpresa.ColumnNames.CodEmp_FunEmp) Then
                     resultadoExecucao.AddMensagem("O preenchimento do código da empresa é obrigatório")
                     resultadoExecucao.Sucesso = False
                 End If
@@ -361,7 +369,7 @@ Public Class GerFuncao
         Try
             Dim resultadoExecucao As New ResultadoExecucao
             Dim funcaoEmpresa As New FuncaoEmpresa
-            infoFuncaoEmpresa.AtInat_FunEmp = EnumStatusVigencia.Inativo
+            infoFuncaoEmpresa.AtInat_FunEmp = enumAtInat.Inativo
             With funcaoEmpresa
                 .Alter(infoFuncaoEmpresa)
                 resultadoExecucao.Sucesso = True
@@ -379,24 +387,24 @@ Public Class GerFuncao
         Dim historico As New HistoricoFuncaoEmpresa
         Try
             With historico
-                .Query.AddResultColumn(Data.HistoricoFuncaoEmpresaColumn.Num_HFunEmp)
-                .Query.AddResultColumn(Data.HistoricoFuncaoEmpresaColumn.NumFunc_HFunEmp)
-                .Query.AddResultColumn(Data.HistoricoFuncaoEmpresaColumn.CodEmp_HFunEmp)
-                .Query.AddResultColumn(Data.HistoricoFuncaoEmpresaColumn.Descricao_HFunEmp)
-                .Query.AddResultColumn(Data.HistoricoFuncaoEmpresaColumn.CodCbo_HFunEmp)
-                .Query.AddResultColumn(Data.HistoricoFuncaoEmpresaColumn.DataInicio_HFunEmp)
-                .Query.AddResultColumn(Data.HistoricoFuncaoEmpresaColumn.DataTermino_HFunEmp)
-                .Query.AddResultColumn(Data.HistoricoFuncaoEmpresaColumn.AtInat_HFunEmp)
-                .Query.AddResultColumn(Data.HistoricoFuncaoEmpresaColumn.UsrAlt_HFunEmp)
-                .Query.AddResultColumn(Data.HistoricoFuncaoEmpresaColumn.DataAlt_HFunEmp)
-                .Query.AddResultColumn(Data.HistoricoFuncaoEmpresaColumn.Acao_HFunEmp)
-                .Query.AddResultColumn(Data.HistoricoFuncaoEmpresaColumn.Anexos_HFunEmp)
-                .Query.AddResultColumn(Data.HistoricoFuncaoEmpresaColumn.CodEvento_HFunEmp)
+                .Query.AddResultColumn(HistoricoFuncaoEmpresa.ColumnNames.Num_HFunEmp)
+                .Query.AddResultColumn(HistoricoFuncaoEmpresa.ColumnNames.NumFunc_HFunEmp)
+                .Query.AddResultColumn(HistoricoFuncaoEmpresa.ColumnNames.CodEmp_HFunEmp)
+                .Query.AddResultColumn(HistoricoFuncaoEmpresa.ColumnNames.Descricao_HFunEmp)
+                .Query.AddResultColumn(HistoricoFuncaoEmpresa.ColumnNames.CodCbo_HFunEmp)
+                .Query.AddResultColumn(HistoricoFuncaoEmpresa.ColumnNames.DataInicio_HFunEmp)
+                .Query.AddResultColumn(HistoricoFuncaoEmpresa.ColumnNames.DataTermino_HFunEmp)
+                .Query.AddResultColumn(HistoricoFuncaoEmpresa.ColumnNames.AtInat_HFunEmp)
+                .Query.AddResultColumn(HistoricoFuncaoEmpresa.ColumnNames.UsrAlt_HFunEmp)
+                .Query.AddResultColumn(HistoricoFuncaoEmpresa.ColumnNames.DataAlt_HFunEmp)
+                .Query.AddResultColumn(HistoricoFuncaoEmpresa.ColumnNames.Acao_HFunEmp)
+                .Query.AddResultColumn(HistoricoFuncaoEmpresa.ColumnNames.Anexos_HFunEmp)
+                .Query.AddResultColumn(HistoricoFuncaoEmpresa.ColumnNames.CodEvento_HFunEmp)
                 .Where.NumFunc_HFunEmp.Value = codigoFuncao
                 .Where.CodEmp_HFunEmp.Operator = WhereParameter.Operand.Equal
                 .Where.CodEmp_HFunEmp.Value = codigoEmpresa
 
-                .Query.AddOrderBy(HistoricoFuncaoEmpresaColumn.Num_HFunEmp, WhereParameter.Dir.DESC)
+                .Query.AddOrderBy(HistoricoFuncaoEmpresa.ColumnNames.Num_HFunEmp, WhereParameter.Dir.DESC)
                 .Query.Load()
             End With
             Return historico
@@ -685,7 +693,7 @@ Public Class GerFuncao
                         End If
                         .DataAlt_FunEmp = DateTime.Now
                         .UsrAlt_FunEmp = usuario
-                        .AtInat_FunEmp = eAtivoInativo.Ativo
+                        .AtInat_FunEmp = enumAtInat.Ativo
                         .SetColumnNull(.ColumnNames.Anexos_FunEmp)
                     End With
 
@@ -880,7 +888,7 @@ Public Class GerFuncao
             ' An event with no end date passes Nothing, which the period lookups take as an open
             ' period.
             Dim data_fim As New Nullable(Of Date)
-            If eventoConf.IsColumnNull(EventoConfirmadoColumn.DataTermino_evtc) Then
+            If eventoConf.IsColumnNull(EventoConfirmado.ColumnNames.DataTermino_evtc) Then
                 data_fim = Nothing
             Else
                 data_fim = eventoConf.DataTermino_evtc
@@ -947,7 +955,7 @@ Public Class GerFuncao
             Dim result As New ResultadoExecucao
 
             Dim data_fim As New Nullable(Of Date)
-            If evento.IsColumnNull(EventoConfirmadoColumn.DataTermino_evtc) Then
+            If evento.IsColumnNull(EventoConfirmado.ColumnNames.DataTermino_evtc) Then
                 data_fim = Nothing
             Else
                 data_fim = evento.DataTermino_evtc
@@ -977,7 +985,7 @@ Public Class GerFuncao
             Dim result As New ResultadoExecucao
 
             Dim data_fim As New Nullable(Of Date)
-            If evento.IsColumnNull(EventoConfirmadoColumn.DataTermino_evtc) Then
+            If evento.IsColumnNull(EventoConfirmado.ColumnNames.DataTermino_evtc) Then
                 data_fim = Nothing
             Else
                 data_fim = evento.DataTermino_evtc
@@ -1074,7 +1082,7 @@ Public Class GerFuncao
             Dim resultado As New ResultadoExecucao
 
             Dim data_fim As New Nullable(Of Date)
-            If evento.IsColumnNull(EventoConfirmadoColumn.DataTermino_evtc) Then
+            If evento.IsColumnNull(EventoConfirmado.ColumnNames.DataTermino_evtc) Then
                 data_fim = Nothing
             Else
                 data_fim = evento.DataTermino_evtc

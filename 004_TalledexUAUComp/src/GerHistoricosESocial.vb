@@ -28,7 +28,7 @@ Public Class GerHistoricosESocial
 
             ' A null end date leaves strDateTermino as "", and the lookup then applies no end-date
             ' filter.
-            If Not eventoConf.IsColumnNull(EventoConfirmadoColumnNames.DataTermino_evtc) Then
+            If Not eventoConf.IsColumnNull(EventoConfirmado.ColumnNames.DataTermino_evtc) Then
                 strDateTermino = eventoConf.DataTermino_evtc
             End If
 
@@ -269,7 +269,7 @@ Public Class GerHistoricosESocial
                 ' Top 1 ordered by Num descending returns the most recent row. Unlike the other
                 ' lookups, this one does not exclude action 3 rows.
                 .Query.Top = 1
-                .Query.AddOrderBy(HistoricoEmpresaEstabelecimentoColumnNames.Num_HistEmpEst, WhereParameter.Dir.DESC)
+                .Query.AddOrderBy(HistoricoEmpresaEstabelecimento.ColumnNames.Num_HistEmpEst, WhereParameter.Dir.DESC)
                 .Where.CodEmp_HistEmpEst.Value = CodigoEmpresa
                 .Where.Origem_HistEmpEst.Value = origem
                 .Query.Load()
@@ -332,7 +332,7 @@ Public Class GerHistoricosESocial
             Dim historicoEmpresaEstabelecimento As New HistoricoEmpresaEstabelecimento
             With historicoEmpresaEstabelecimento
                 .Query.Top = 1
-                .Query.AddOrderBy(HistoricoEmpresaEstabelecimentoColumnNames.Num_HistEmpEst, WhereParameter.Dir.DESC)
+                .Query.AddOrderBy(HistoricoEmpresaEstabelecimento.ColumnNames.Num_HistEmpEst, WhereParameter.Dir.DESC)
                 .Where.CodEmp_HistEmpEst.Value = CodigoEmpresa
                 .Where.Origem_HistEmpEst.Value = origem
                 .Where.DataInicio_HistEmpEst.Value = dataInicio

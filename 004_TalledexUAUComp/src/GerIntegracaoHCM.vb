@@ -134,7 +134,7 @@ Public Class GerIntegracaoHCM
     Function ExisteVinculoPessoa(cod_pes As String) As Boolean
         Try
             Dim IntegrationRuning As ISincronizacaoPessoas = FabricaServicos.CriarInstanciaObjeto(Of ISincronizacaoPessoas)(New List(Of Short))
-            If IntegrationRuning.TesteConexao() Then
+            If IntegrationRuning.TesteConexao("") Then
                 Return IntegrationRuning.ExisteVinculoPessoa(cod_pes)
             End If
             Return False

@@ -83,7 +83,7 @@ Partial Public Class GerIntegracaoSPC
             End If
 
             ' The parcel's company must be among the companies linked to the configuration.
-            If config.Empresas Is Nothing Or config.Empresas.Count = 0 Or Not config.Empresas.Any(Function(x) x.Empresa = oParcela.Empresa) Then
+            If config.Empresas Is Nothing Or config.Empresas.Count = 0 Or Not config.Empresas.Any(Function(x) x.Id = oParcela.Empresa) Then
                 resultadoEnvio.LimparMensagem()
                 msg = String.Format("{0} A empresa da parcela não possui configuração de integração vinculada!.", msg)
                 resultadoEnvio.LimparMensagem()
@@ -317,7 +317,7 @@ Partial Public Class GerIntegracaoSPC
                     pesFiscaSpc.datanascimentoSpecified = True
                     pesFiscaSpc.telefone = dadosTelefone
 
-                    dadosSpc.tipopessoa = WebServiceSpcBrasil.TipoPessoa.F
+                    dadosSpc.tipopessoa = Comp.WebServiceSpcBrasil.TipoPessoa.F
                     dadosSpc.dadospessoafisica = pesFiscaSpc
                 Case 1
                     Dim dadosCNPJ As New WebServiceSpcBrasil.Cnpj
@@ -328,7 +328,7 @@ Partial Public Class GerIntegracaoSPC
                     pesJuridicaSpc.razaosocial = pessoa.Nome_pes
                     pesJuridicaSpc.nomecomercial = pessoa.NomeFant_Pes
 
-                    dadosSpc.tipopessoa = WebServiceSpcBrasil.TipoPessoa.J
+                    dadosSpc.tipopessoa = Comp.WebServiceSpcBrasil.TipoPessoa.J
                     dadosSpc.dadospessoajuridica = pesJuridicaSpc
             End Select
             Return dadosSpc
@@ -368,7 +368,7 @@ Partial Public Class GerIntegracaoSPC
                     dadosCPF.numero = pessoa.Cpf_pes
                     pesFiscaSpc.cpf = dadosCPF
 
-                    dadosExcluirSpcBrasil.tipopessoa = WebServiceSpcBrasil.TipoPessoa.F
+                    dadosExcluirSpcBrasil.tipopessoa = Comp.WebServiceSpcBrasil.TipoPessoa.F
                     dadosExcluirSpcBrasil.dadospessoafisica = pesFiscaSpc
                     dadosExcluirSpcBrasil.motivoexclusao = motivoExclusao
 
@@ -382,7 +382,7 @@ Partial Public Class GerIntegracaoSPC
 
                     motivoExclusao.descricaomotivo = descrMotivoExclusao
 
-                    dadosExcluirSpcBrasil.tipopessoa = WebServiceSpcBrasil.TipoPessoa.J
+                    dadosExcluirSpcBrasil.tipopessoa = Comp.WebServiceSpcBrasil.TipoPessoa.J
                     dadosExcluirSpcBrasil.dadospessoajuridica = pesJuridicaSpc
                     dadosExcluirSpcBrasil.datacompra = oParcelas.DataCadVenda
                     dadosExcluirSpcBrasil.datacompraSpecified = True

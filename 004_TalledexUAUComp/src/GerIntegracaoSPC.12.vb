@@ -244,7 +244,7 @@ Partial Public Class GerIntegracaoSPC
     Private Function CarregarOperadoresDaConfiguracao(ByVal listaIdsOperadores As List(Of Integer)) As List(Of DTOInadimplenciaOperador)
         Dim operadores As New List(Of DTOInadimplenciaOperador)
         listaIdsOperadores.ForEach(Sub(x)
-                                       Dim oper = New RepInadimplenciaOperador().CarregarPorId(x)
+                                       Dim oper = ObterOperador(x)
                                        If oper IsNot Nothing Then operadores.AddIfNotExists(oper)
                                    End Sub)
         Return operadores

@@ -26,29 +26,29 @@ Partial Public Class GerIntegracaoSPC
 
             Dim collClasse As New SPCSerasa()
 
-            collClasse.Query.AddResultColumn(SPCSerasa.ColumnNames.Empresa_spc, SPCSerasa.ColumnNames.Empresa_prc)
-            collClasse.Query.AddResultColumn(SPCSerasa.ColumnNames.Obra_spc, SPCSerasa.ColumnNames.Obra_Prc)
-            collClasse.Query.AddResultColumn(SPCSerasa.ColumnNames.NumVen_spc, SPCSerasa.ColumnNames.NumVend_prc)
-            collClasse.Query.AddResultColumn(SPCSerasa.ColumnNames.Cliente_CVen)
-            collClasse.Query.AddResultColumn(SPCSerasa.ColumnNames.Nome_pes)
-            collClasse.Query.AddResultColumn(SPCSerasa.ColumnNames.DataVenc_spc, SPCSerasa.ColumnNames.Data_Prc)
+            collClasse.Query.AddResultColumn(SPCSerasa.ColumnNames.Empresa_spc, ContasReceber.ColumnNames.Empresa_prc)
+            collClasse.Query.AddResultColumn(SPCSerasa.ColumnNames.Obra_spc, ContasReceber.ColumnNames.Obra_Prc)
+            collClasse.Query.AddResultColumn(SPCSerasa.ColumnNames.NumVen_spc, ContasReceber.ColumnNames.NumVend_prc)
+            collClasse.Query.AddResultColumn(VendaClientes.ColumnNames.Cliente_CVen)
+            collClasse.Query.AddResultColumn(Pessoas.ColumnNames.Nome_pes)
+            collClasse.Query.AddResultColumn(SPCSerasa.ColumnNames.DataVenc_spc, ContasReceber.ColumnNames.Data_Prc)
             ' Days late are computed on the server clock. A due date of the 1st read on the 11th
             ' gives 10; future due dates give negative values.
             collClasse.Query.AddResultExpression("DATEDIFF(day, " & SPCSerasa.ColumnNames.DataVenc_spc & ", GETDATE())", "DiasDeAtraso")
-            collClasse.Query.AddResultColumn(SPCSerasa.ColumnNames.ValParc_spc, SPCSerasa.ColumnNames.Valor_Prc)
-            collClasse.Query.AddResultColumn(SPCSerasa.ColumnNames.TipoPar_spc, SPCSerasa.ColumnNames.Tipo_Prc)
-            collClasse.Query.AddResultColumn(SPCSerasa.ColumnNames.NumParc_spc, SPCSerasa.ColumnNames.NumParc_Prc)
-            collClasse.Query.AddResultColumn(SPCSerasa.ColumnNames.NumParcGer_spc, SPCSerasa.ColumnNames.NumParcGer_Prc)
-            collClasse.Query.AddResultColumn(SPCSerasa.ColumnNames.Desc_emp)
-            collClasse.Query.AddResultColumn(SPCSerasa.ColumnNames.Descr_obr)
+            collClasse.Query.AddResultColumn(SPCSerasa.ColumnNames.ValParc_spc, ContasReceber.ColumnNames.Valor_Prc)
+            collClasse.Query.AddResultColumn(SPCSerasa.ColumnNames.TipoPar_spc, ContasReceber.ColumnNames.Tipo_Prc)
+            collClasse.Query.AddResultColumn(SPCSerasa.ColumnNames.NumParc_spc, ContasReceber.ColumnNames.NumParc_Prc)
+            collClasse.Query.AddResultColumn(SPCSerasa.ColumnNames.NumParcGer_spc, ContasReceber.ColumnNames.NumParcGer_Prc)
+            collClasse.Query.AddResultColumn(Empresas.ColumnNames.Desc_emp)
+            collClasse.Query.AddResultColumn(Obras.ColumnNames.Descr_obr)
             collClasse.Query.AddResultColumn(SPCSerasa.ColumnNames.DataCad_spc)
             collClasse.Query.AddResultColumn(SPCSerasa.ColumnNames.UsrCad_spc)
             collClasse.Query.AddResultColumn(SPCSerasa.ColumnNames.DataBaixa_spc)
             collClasse.Query.AddResultColumn(SPCSerasa.ColumnNames.UsrBaixa_spc)
-            collClasse.Query.AddResultColumn(SPCSerasa.ColumnNames.Data_Ven)
+            collClasse.Query.AddResultColumn(Vendas.ColumnNames.Data_Ven)
             collClasse.Query.AddResultColumn(SPCSerasa.ColumnNames.Num_spc)
             collClasse.Query.AddResultColumn(SPCSerasa.ColumnNames.Status_spc)
-            collClasse.Query.AddResultColumn(SPCSerasa.ColumnNames.StatusCobranca_Ven)
+            collClasse.Query.AddResultColumn(Vendas.ColumnNames.StatusCobranca_Ven)
             collClasse.Query.AddResultColumn("Tipo_Cven", "Tipo_CVen")
             collClasse.Query.AddResultColumn(SPCSerasa.ColumnNames.NovoIdContrato_spc)
             ' Builds a text sort key. Under SQL Server's default null handling, a NULL in any part
@@ -59,7 +59,7 @@ Partial Public Class GerIntegracaoSPC
             concatenaChaves.Append(" + '-' + ")
             concatenaChaves.AppendFormat("CAST({0} AS VARCHAR)", SPCSerasa.ColumnNames.NumVen_spc)
             concatenaChaves.Append(" + '-' + ")
-            concatenaChaves.Append(SPCSerasa.ColumnNames.Nome_pes)
+            concatenaChaves.Append(Pessoas.ColumnNames.Nome_pes)
             concatenaChaves.Append(" + '-' + ")
             concatenaChaves.Append(SPCSerasa.ColumnNames.TipoPar_spc)
             concatenaChaves.Append(" + '-' + ")
@@ -88,24 +88,24 @@ Partial Public Class GerIntegracaoSPC
             ' Only paid instalments survive the inner join with received accounts.
             If filtrarSoRecebidas = True Then
                 collClasse.Joins.Add("Recebidas", JoinParameter.enumJoinType.Inner)
-                collClasse.Joins("Recebidas").Empresa_spc.JoinColumn = _ContasReceberBaixadas.ColumnNames.Empresa_rec
-                collClasse.Joins("Recebidas").Obra_spc.JoinColumn = _ContasReceberBaixadas.ColumnNames.Obra_Rec
-                collClasse.Joins("Recebidas").NumVen_spc.JoinColumn = _ContasReceberBaixadas.ColumnNames.NumVend_Rec
-                collClasse.Joins("Recebidas").TipoPar_spc.JoinColumn = _ContasReceberBaixadas.ColumnNames.Tipo_Rec
-                collClasse.Joins("Recebidas").NumParc_spc.JoinColumn = _ContasReceberBaixadas.ColumnNames.NumParc_Rec
-                collClasse.Joins("Recebidas").NumParcGer_spc.JoinColumn = _ContasReceberBaixadas.ColumnNames.NumParcGer_Rec
+                collClasse.Joins("Recebidas").Empresa_spc.JoinColumn = _Recebidas.ColumnNames.Empresa_rec
+                collClasse.Joins("Recebidas").Obra_spc.JoinColumn = _Recebidas.ColumnNames.Obra_Rec
+                collClasse.Joins("Recebidas").NumVen_spc.JoinColumn = _Recebidas.ColumnNames.NumVend_Rec
+                collClasse.Joins("Recebidas").TipoPar_spc.JoinColumn = _Recebidas.ColumnNames.Tipo_Rec
+                collClasse.Joins("Recebidas").NumParc_spc.JoinColumn = _Recebidas.ColumnNames.NumParc_Rec
+                collClasse.Joins("Recebidas").NumParcGer_spc.JoinColumn = _Recebidas.ColumnNames.NumParcGer_Rec
             Else
                 ' StatusCbr_Prc exists only in this branch. The left join keeps SPC rows with no
                 ' open receivable, leaving that column NULL.
-                collClasse.Query.AddResultColumn(SPCSerasa.ColumnNames.StatusCbr_Prc)
+                collClasse.Query.AddResultColumn(ContasReceber.ColumnNames.StatusCbr_Prc)
 
                 collClasse.Joins.Add("ContasReceber", JoinParameter.enumJoinType.LeftOuter)
-                collClasse.Joins("ContasReceber").Empresa_spc.JoinColumn = _ContasAReceber.ColumnNames.Empresa_prc
-                collClasse.Joins("ContasReceber").Obra_spc.JoinColumn = _ContasAReceber.ColumnNames.Obra_Prc
-                collClasse.Joins("ContasReceber").NumVen_spc.JoinColumn = _ContasAReceber.ColumnNames.NumVend_prc
-                collClasse.Joins("ContasReceber").TipoPar_spc.JoinColumn = _ContasAReceber.ColumnNames.Tipo_Prc
-                collClasse.Joins("ContasReceber").NumParc_spc.JoinColumn = _ContasAReceber.ColumnNames.NumParc_Prc
-                collClasse.Joins("ContasReceber").NumParcGer_spc.JoinColumn = _ContasAReceber.ColumnNames.NumParcGer_Prc
+                collClasse.Joins("ContasReceber").Empresa_spc.JoinColumn = _ContasReceber.ColumnNames.Empresa_prc
+                collClasse.Joins("ContasReceber").Obra_spc.JoinColumn = _ContasReceber.ColumnNames.Obra_Prc
+                collClasse.Joins("ContasReceber").NumVen_spc.JoinColumn = _ContasReceber.ColumnNames.NumVend_prc
+                collClasse.Joins("ContasReceber").TipoPar_spc.JoinColumn = _ContasReceber.ColumnNames.Tipo_Prc
+                collClasse.Joins("ContasReceber").NumParc_spc.JoinColumn = _ContasReceber.ColumnNames.NumParc_Prc
+                collClasse.Joins("ContasReceber").NumParcGer_spc.JoinColumn = _ContasReceber.ColumnNames.NumParcGer_Prc
             End If
 
 
@@ -148,20 +148,20 @@ Partial Public Class GerIntegracaoSPC
                 ' Single quotes are doubled so the list stays inside the SQL string literal passed
                 ' to fn_ListEmpObr with ',' as separator.
                 collClasse.Joins.Add("SELECT * FROM fn_ListEmpObr('" & listaEmpObr.Replace("'", "''") & "',',')", "EmpObras", JoinParameter.enumJoinType.Inner, True)
-                collClasse.Joins("EmpObras").Empresa_spc.JoinColumn = _fn_ListEmpObr.ColumnNames.Empresa
-                collClasse.Joins("EmpObras").Obra_spc.JoinColumn = _fn_ListEmpObr.ColumnNames.Obra
+                collClasse.Joins("EmpObras").Empresa_spc.JoinColumn = "Empresa"
+                collClasse.Joins("EmpObras").Obra_spc.JoinColumn = "Obra"
             End If
 
             ' EParte_Rec comes from the Recebidas join, so naoFiltrarRecebidasParcial has effect
             ' only together with filtrarSoRecebidas.
             If filtrarSoRecebidas = True And naoFiltrarRecebidasParcial = True Then
-                collClasse.Query.AddWhereParemeter(Conj.AndC, ContasReceberBaixadas.ColumnNames.EParte_Rec, SqlDbType.Int, WhereParameter.Operand.Equal, 0)
+                collClasse.Query.AddWhereParemeter(Conj.AndC, Recebidas.ColumnNames.EParte_Rec, SqlDbType.Int, WhereParameter.Operand.Equal, 0)
             End If
 
             collClasse.Query.AddOrderBy(SPCSerasa.ColumnNames.Empresa_spc, WhereParameter.Dir.ASC)
             collClasse.Query.AddOrderBy(SPCSerasa.ColumnNames.Obra_spc, WhereParameter.Dir.ASC)
             collClasse.Query.AddOrderBy(SPCSerasa.ColumnNames.NumVen_spc, WhereParameter.Dir.ASC)
-            collClasse.Query.AddOrderBy(SPCSerasa.ColumnNames.Cliente_CVen, WhereParameter.Dir.ASC)
+            collClasse.Query.AddOrderBy(VendaClientes.ColumnNames.Cliente_CVen, WhereParameter.Dir.ASC)
             ' Within each sale and client, the latest due date comes first.
             collClasse.Query.AddOrderBy(SPCSerasa.ColumnNames.DataVenc_spc, WhereParameter.Dir.DESC)
             collClasse.Query.AddOrderBy(SPCSerasa.ColumnNames.TipoPar_spc, WhereParameter.Dir.ASC)
@@ -190,7 +190,7 @@ Partial Public Class GerIntegracaoSPC
         Dim listaDeRegras As New List(Of IRegrasInadimplencia)
 
         Try
-            listaDeRegras = service.ConsultarRegrasInadimplencia((IncluirOuExcluirSPC.excluir))
+            listaDeRegras = service.ConsultarRegrasInadimplencia((IncluirOuExcluirSPC.excluir), -1, 1)
 
             ' With no exclusion rules, the method returns an empty list without looking up pending
             ' sends.
@@ -241,7 +241,7 @@ Partial Public Class GerIntegracaoSPC
         Dim listaDeRegras As New List(Of IRegrasInadimplencia)
 
         Try
-            listaDeRegras = service.ConsultarRegrasInadimplencia((IncluirOuExcluirSPC.incluir))
+            listaDeRegras = service.ConsultarRegrasInadimplencia((IncluirOuExcluirSPC.incluir), -1, 1)
 
             ' With no inclusion rules, pending inclusion sends are not returned either.
             If listaDeRegras Is Nothing OrElse listaDeRegras.Count = 0 Then

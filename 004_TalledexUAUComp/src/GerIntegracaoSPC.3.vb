@@ -40,7 +40,7 @@ Partial Public Class GerIntegracaoSPC
 
             If dtoSpcboaVista Is Nothing Then
                 resultado.Sucesso = False
-                resultado.AddMensagem(MontarIdentificacaoParcelaIntegradora(Enumeradores.TipoIntegradora.SPC_BoaVista, parcelaTitular, "A empresa da parcela não está vinculada a uma configuração!"))
+                resultado.AddMensagem(MontarIdentificacaoParcelaIntegradora(ConfigInadimplencia.Enumeradores.TipoIntegradora.SPCBoaVista, parcelaTitular, "A empresa da parcela não está vinculada a uma configuração!"))
             Else
                 ' The access settings passed for the batch replace whatever the stored
                 ' configuration holds.
@@ -127,7 +127,7 @@ Partial Public Class GerIntegracaoSPC
                 .NomeTitular = parcela.Nome_pes
                 ' InStr searches for Tipo_CVen inside "2", so "2" or an empty value gives "A" and
                 ' any other value gives "C".
-                .TipoTitular = IIf(InStr(1, "2", parcela.Tipo_CVen) <> 0, "A", "C")
+                .TipoTitular = IIf(InStr(1, "2", CStr(parcela.Tipo_CVen)) <> 0, "A", "C")
                 .RegraUtilizada = parcela.RegraUtilizada
             End With
 

@@ -60,12 +60,12 @@ Partial Public Class GerIntegracaoSPC
                 configSPC = ObterConfiguracao(codigoConfiguracao)
                 If configSPC Is Nothing Then
                     resultado.Sucesso = False
-                    resultado.AddMensagem(MontarIdentificacaoParcelaIntegradora(TipoIntegradora.SPC, parcela, "Configuração selecionada inconsistente!"))
+                    resultado.AddMensagem(MontarIdentificacaoParcelaIntegradora(TipoIntegradora.SPCBoaVista, parcela, "Configuração selecionada inconsistente!"))
                     Return resultado
                 Else
-                    If (configSPC.Empresas.Any(Function(e) e.Empresa = parcela.Empresa) = False) Then
+                    If (configSPC.Empresas.Any(Function(e) e.Id = parcela.Empresa) = False) Then
                         resultado.Sucesso = False
-                        resultado.AddMensagem(MontarIdentificacaoParcelaIntegradora(TipoIntegradora.SPC, parcela, "A empresa da parcela não está vinculada na configuração selecionada!"))
+                        resultado.AddMensagem(MontarIdentificacaoParcelaIntegradora(TipoIntegradora.SPCBoaVista, parcela, "A empresa da parcela não está vinculada na configuração selecionada!"))
                         Return resultado
                     End If
                 End If
@@ -76,7 +76,7 @@ Partial Public Class GerIntegracaoSPC
             If String.IsNullOrEmpty(spcBoaVistaDTO.Ip) OrElse String.IsNullOrEmpty(spcBoaVistaDTO.Porta) Then
                 resultado.Sucesso = False
                 resultado.Continua = False
-                resultado.AddMensagem(MontarIdentificacaoParcelaIntegradora(TipoIntegradora.SPC, parcela, "Dados da comunicação TCP/IP para envio de remessa ao SPC não foram configurados para a empresa solicitante informada!"))
+                resultado.AddMensagem(MontarIdentificacaoParcelaIntegradora(TipoIntegradora.SPCBoaVista, parcela, "Dados da comunicação TCP/IP para envio de remessa ao SPC não foram configurados para a empresa solicitante informada!"))
                 resultado.AddMensagem("")
                 Return resultado
             End If
@@ -101,7 +101,7 @@ Partial Public Class GerIntegracaoSPC
 
             If bExisteBloqueio = True Then
                 resultado.Sucesso = False
-                resultado.AddMensagem(MontarIdentificacaoParcelaIntegradora(TipoIntegradora.SPC, parcela, bloqueioMensagem))
+                resultado.AddMensagem(MontarIdentificacaoParcelaIntegradora(TipoIntegradora.SPCBoaVista, parcela, bloqueioMensagem))
                 resultado.AddMensagem("")
                 Return resultado
             Else
@@ -110,7 +110,7 @@ Partial Public Class GerIntegracaoSPC
                 pessoa.LoadByPrimaryKey(parcela.CodPes)
 
                 endereco = New Repositorio.PesEndereco
-                endereco.LoadByPrimaryKey(parcela.CodPes, Helpers.TipoEndereco.Padrao)
+                endereco.LoadByPrimaryKey(parcela.CodPes, PesEndereco.TipoEndereco.Principal)
 
                 connectionBuilder.Clear()
 
@@ -136,7 +136,7 @@ Partial Public Class GerIntegracaoSPC
                     Catch ex As Exception
                         resultado.Sucesso = False
                         resultado.Continua = False
-                        resultado.AddMensagem(MontarIdentificacaoParcelaIntegradora(TipoIntegradora.SPC, parcela, "Não foi possível estabelecer comunicação com o endereço TCP/IP e Porta configurados para a empresa solicitante. Favor verificar a configuração!"))
+                        resultado.AddMensagem(MontarIdentificacaoParcelaIntegradora(TipoIntegradora.SPCBoaVista, parcela, "Não foi possível estabelecer comunicação com o endereço TCP/IP e Porta configurados para a empresa solicitante. Favor verificar a configuração!"))
                         resultado.AddMensagem("")
                         Return resultado
                     End Try
@@ -182,7 +182,7 @@ Partial Public Class GerIntegracaoSPC
                         If ExisteParcelaTitularEnviadaSPCAtiva(iSPCInfo) Then
                             jaEnviado = True
                             resultado.Sucesso = False
-                            resultado.AddMensagem(MontarIdentificacaoParcelaIntegradora(TipoIntegradora.SPC, parcela, "Parcela já foi enviada ao SPC e está ativa."))
+                            resultado.AddMensagem(MontarIdentificacaoParcelaIntegradora(TipoIntegradora.SPCBoaVista, parcela, "Parcela já foi enviada ao SPC e está ativa."))
                             resultado.AddMensagem("")
                         End If
 
@@ -194,13 +194,13 @@ Partial Public Class GerIntegracaoSPC
                             oParamVeritem.NumeroVenda = CType(parcela.NumVen, Int32)
                             oParamVeritem.TipoValidacao = EnTipoValidacao.Parcelas
                             oParamVeritem.AdicionarChaveParcela(parcela.TipoPar, CType(parcela.numParc, Int32), CType(parcela.NumParcGer, Int32))
-                            Dim oVendaHistPend As DTOVendaHistPendente = oVenda.VendaHistPendente(oParamVeritem)
+                            Dim oVendaHistPend As GerVenda.VendaPendente = oVenda.VendaHistPendente(oParamVeritem)
                             ' Pending maintenance on the sale also blocks inclusion, and it uses
                             ' the same jaEnviado flag.
                             If oVendaHistPend.Pendente Then
                                 jaEnviado = True
                                 resultado.Sucesso = False
-                                resultado.AddMensagem(MontarIdentificacaoParcelaIntegradora(TipoIntegradora.SPC, parcela, "A venda possui manutenção pendente."))
+                                resultado.AddMensagem(MontarIdentificacaoParcelaIntegradora(TipoIntegradora.SPCBoaVista, parcela, "A venda possui manutenção pendente."))
                                 resultado.AddMensagem("")
                             End If
                         End If
@@ -209,7 +209,7 @@ Partial Public Class GerIntegracaoSPC
 
                         If spc.DefaultView.EOF Then
                             resultado.Sucesso = False
-                            resultado.AddMensagem(MontarIdentificacaoParcelaIntegradora(TipoIntegradora.SPC, parcela, $"Não localizada com a chave [{parcela.NumSPC}]"))
+                            resultado.AddMensagem(MontarIdentificacaoParcelaIntegradora(TipoIntegradora.SPCBoaVista, parcela, $"Não localizada com a chave [{parcela.NumSPC}]"))
                             resultado.AddMensagem("")
                             Return resultado
                         End If
@@ -362,7 +362,7 @@ Partial Public Class GerIntegracaoSPC
                             ' The bureau message follows the code: 79 characters starting at
                             ' inicioRetorno + 2. That is characters 500–578 for Integra and
                             ' 398–476 for Sophus.
-                            resultado.AddMensagem(MontarIdentificacaoParcelaIntegradora(TipoIntegradora.SPC, parcela, sbDadosRetorno.ToString().Substring(inicioRetorno + 2, 79).Trim()))
+                            resultado.AddMensagem(MontarIdentificacaoParcelaIntegradora(TipoIntegradora.SPCBoaVista, parcela, sbDadosRetorno.ToString().Substring(inicioRetorno + 2, 79).Trim()))
                             If inicioRetorno = INICIO_RETORNO_SPO_INTEGRA Then
                                 ' Only the Integra layout also adds the full raw reply to the
                                 ' messages.
@@ -381,7 +381,7 @@ Partial Public Class GerIntegracaoSPC
                                 End If
                             End If
 
-                            resultado.AddMensagem(MontarIdentificacaoParcelaIntegradora(TipoIntegradora.SPC, parcela, ComentarioSPC))
+                            resultado.AddMensagem(MontarIdentificacaoParcelaIntegradora(TipoIntegradora.SPCBoaVista, parcela, ComentarioSPC))
 
                             ' resultado.Mensagem already includes the line added just above, so
                             ' the e-mail carries the error comment.
@@ -400,7 +400,7 @@ Partial Public Class GerIntegracaoSPC
 
                 Else
                     resultado.Sucesso = False
-                    resultado.AddMensagem(MontarIdentificacaoParcelaIntegradora(TipoIntegradora.SPC, parcela, connectionBuilder.ToString()))
+                    resultado.AddMensagem(MontarIdentificacaoParcelaIntegradora(TipoIntegradora.SPCBoaVista, parcela, connectionBuilder.ToString()))
                     resultado.AddMensagem("")
                     razaoConnected = False
                 End If
@@ -471,6 +471,26 @@ Partial Public Class GerIntegracaoSPC
             Return False
         End If
 
+    End Function
+
+    ''' <summary>
+    ''' The control row of the instalment for this integrator and action. When there is none it is
+    ''' written first (MontarInfoControle), so the row exists while the send runs and the caller
+    ''' can delete it afterwards.
+    ''' </summary>
+    Private Function GarantirRegistroControle(oParcela As DTOParcelaTitular, integradora As Byte, acao As Short, usuario As String) As Repositorio.ControleSPCSerasa
+        Try
+            Dim oControle As Repositorio.ControleSPCSerasa = ConsultarControle(oParcela.Empresa, oParcela.Obra, oParcela.NumVen, oParcela.TipoPar, oParcela.numParc, oParcela.NumParcGer, integradora, acao)
+
+            If oControle.DefaultView.EOF Then
+                oControle.Insert(MontarInfoControle(oParcela, integradora, acao, usuario))
+                oControle = ConsultarControle(oParcela.Empresa, oParcela.Obra, oParcela.NumVen, oParcela.TipoPar, oParcela.numParc, oParcela.NumParcGer, integradora, acao)
+            End If
+
+            Return oControle
+        Catch ex As Exception
+            Throw
+        End Try
     End Function
 
     ''' <summary>

@@ -33,7 +33,7 @@ Partial Public Class GerIntegracaoSPC
             Dim cidadeSacado As String = MetodosGerais.TrocarCaracteresEspeciaisDoTexto(SafeRightPad(If(Enderecopessoa IsNot Nothing, Enderecopessoa.Cidade_pend, String.Empty), 35, 35), 0)
             Dim ufSacado As String = SafeRightPad(If(Enderecopessoa IsNot Nothing, Enderecopessoa.UF_pend, String.Empty), 2, 2)
 
-            Dim cepSacado As String = Helper.MetodosGerais.RetornaApenasNumeros(If(Enderecopessoa IsNot Nothing, Enderecopessoa.CEP_pend, String.Empty))
+            Dim cepSacado As String = MetodosGerais.RetornaApenasNumeros(If(Enderecopessoa IsNot Nothing, Enderecopessoa.CEP_pend, String.Empty))
             If cepSacado.Length = 0 Then
                 cepSacado = "00000000"
             ElseIf cepSacado.Length < 8 Then
@@ -197,7 +197,7 @@ Partial Public Class GerIntegracaoSPC
             Dim bairroConsumidor As String = MetodosGerais.TrocarCaracteresEspeciaisDoTexto(SafeRightPad(Enderecopessoa.Bairro_pend, 30, 30), 0)
             Dim cidadeConsumidor As String = MetodosGerais.TrocarCaracteresEspeciaisDoTexto(SafeRightPad(Enderecopessoa.Cidade_pend, 30, 30), 0)
 
-            Dim cepConsumidor As String = Helper.MetodosGerais.RetornaApenasNumeros(Enderecopessoa.CEP_pend)
+            Dim cepConsumidor As String = MetodosGerais.RetornaApenasNumeros(Enderecopessoa.CEP_pend)
             If cepConsumidor.Length = 0 Then
                 cepConsumidor = "00000000"
             ElseIf cepConsumidor.Length < 8 Then
@@ -324,7 +324,7 @@ Partial Public Class GerIntegracaoSPC
             Dim bairroConsumidor As String = MetodosGerais.TrocarCaracteresEspeciaisDoTexto(SafeRightPad(Enderecopessoa.Bairro_pend, 30, 30), 0)
             Dim cidadeConsumidor As String = MetodosGerais.TrocarCaracteresEspeciaisDoTexto(SafeRightPad(Enderecopessoa.Cidade_pend, 30, 30), 0)
 
-            Dim cepConsumidor As String = Helper.MetodosGerais.RetornaApenasNumeros(Enderecopessoa.CEP_pend)
+            Dim cepConsumidor As String = MetodosGerais.RetornaApenasNumeros(Enderecopessoa.CEP_pend)
             If cepConsumidor.Length = 0 Then
                 cepConsumidor = "00000000"
             ElseIf cepConsumidor.Length < 8 Then
@@ -442,7 +442,7 @@ Partial Public Class GerIntegracaoSPC
 
         Catch ex As Exception
             Dim GerEventos As New GerEventos
-            Dim InfoEventos As EventoInfo
+            Dim InfoEventos As EventosInfo
 
             InfoEventos =
                     GerEventos.MontarInfoEventos(

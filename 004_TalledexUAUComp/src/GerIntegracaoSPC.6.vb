@@ -37,11 +37,11 @@ Partial Public Class GerIntegracaoSPC
     Try
       oResultado.Sucesso = True
 
-      mensagem = MontarIdentificacaoParcelaIntegradora(TipoIntegradora.SPCBr, oParcela, "")
+      mensagem = MontarIdentificacaoParcelaIntegradora(TipoIntegradora.SPCBrasil, oParcela, "")
 
       ' The control record is ensured before validation, so it exists even when validation fails
       ' and the method returns early.
-      oControleSPCSerasa = GarantirRegistroControle(oParcela, TipoIntegradora.SPCBr, RetornarCodigoAcaoSPC(acao), usuario)
+      oControleSPCSerasa = GarantirRegistroControle(oParcela, TipoIntegradora.SPCBrasil, RetornarCodigoAcaoSPC(acao), usuario)
 
       ' Only "I" means insertion; any other action value is validated as an exclusion.
       oResultado = ValidarEnvioSpcBrasil(oParcela, usuario, IIf(String.Equals(acao, "I"),

@@ -112,7 +112,7 @@ Partial Public Class GerIntegracaoSPC
                         ' exclusive only if its Empreendimentos list holds this exact company and
                         ' obra pair.
                         If Not dtoInadimplenciaOperador.CodEmpVinculada.HasValue OrElse dtoInadimplenciaOperador.CodEmpVinculada = 0 Then
-                            If (dtoInadimplenciaOperador.Empreendimentos IsNot Nothing AndAlso dtoInadimplenciaOperador.Empreendimentos.Any(Function(emp) emp.CodEmp = idEmpresa AndAlso emp.CodObra = obra)) Then
+                            If (dtoInadimplenciaOperador.Empreendimentos IsNot Nothing AndAlso dtoInadimplenciaOperador.Empreendimentos.Any(Function(emp) emp.Empresa = idEmpresa AndAlso emp.Obra = obra)) Then
                                 inadimplenciaPopUp.Exclusivo = True
                             End If
                         Else
@@ -122,7 +122,7 @@ Partial Public Class GerIntegracaoSPC
                             ' ignored.
                             If dtoInadimplenciaOperador.Empreendimentos IsNot Nothing AndAlso dtoInadimplenciaOperador.Empreendimentos.Any Then
 
-                                If dtoInadimplenciaOperador.Empreendimentos.Any(Function(emp) emp.CodEmp = idEmpresa AndAlso emp.CodObra = obra) Then
+                                If dtoInadimplenciaOperador.Empreendimentos.Any(Function(emp) emp.Empresa = idEmpresa AndAlso emp.Obra = obra) Then
                                     inadimplenciaPopUp.Exclusivo = True
                                 End If
                             Else
@@ -214,13 +214,13 @@ Partial Public Class GerIntegracaoSPC
                                 .Id = operador
                                 .Descricao = dtoInadimplenciaOperador.Operador.ToUpper
                                 If Not dtoInadimplenciaOperador.CodEmpVinculada.HasValue OrElse dtoInadimplenciaOperador.CodEmpVinculada.Value = 0 Then
-                                    If (dtoInadimplenciaOperador.Empreendimentos IsNot Nothing AndAlso dtoInadimplenciaOperador.Empreendimentos.Any(Function(emp) emp.CodEmp = empresa AndAlso emp.CodObra = obra)) Then
+                                    If (dtoInadimplenciaOperador.Empreendimentos IsNot Nothing AndAlso dtoInadimplenciaOperador.Empreendimentos.Any(Function(emp) emp.Empresa = empresa AndAlso emp.Obra = obra)) Then
                                         .Exclusivo = True
                                     End If
                                 Else
                                     If (dtoInadimplenciaOperador.Empreendimentos IsNot Nothing AndAlso dtoInadimplenciaOperador.Empreendimentos.Any) Then
 
-                                        If dtoInadimplenciaOperador.Empreendimentos.Any(Function(emp) emp.CodEmp = empresa AndAlso emp.CodObra = obra) Then
+                                        If dtoInadimplenciaOperador.Empreendimentos.Any(Function(emp) emp.Empresa = empresa AndAlso emp.Obra = obra) Then
                                             .Exclusivo = True
                                         End If
                                     Else
@@ -232,19 +232,19 @@ Partial Public Class GerIntegracaoSPC
 
                                 End If
                             End With
-                        ElseIf (dtoInadimplenciaOperador.Usuarios IsNot Nothing AndAlso dtoInadimplenciaOperador.Usuarios.Any(Function(user) user.Matricula = usuario)) Then
+                        ElseIf (dtoInadimplenciaOperador.Usuarios IsNot Nothing AndAlso dtoInadimplenciaOperador.Usuarios.Any(Function(user) user.Login = usuario)) Then
 
                             With inadimplenciaPop
                                 .Id = operador
                                 .Descricao = dtoInadimplenciaOperador.Operador.ToUpper
                                 If Not dtoInadimplenciaOperador.CodEmpVinculada.HasValue OrElse dtoInadimplenciaOperador.CodEmpVinculada.Value = 0 Then
-                                    If (dtoInadimplenciaOperador.Empreendimentos IsNot Nothing AndAlso dtoInadimplenciaOperador.Empreendimentos.Any(Function(emp) emp.CodEmp = empresa AndAlso emp.CodObra = obra)) Then
+                                    If (dtoInadimplenciaOperador.Empreendimentos IsNot Nothing AndAlso dtoInadimplenciaOperador.Empreendimentos.Any(Function(emp) emp.Empresa = empresa AndAlso emp.Obra = obra)) Then
                                         .Exclusivo = True
                                     End If
                                 Else
                                     If (dtoInadimplenciaOperador.Empreendimentos IsNot Nothing AndAlso dtoInadimplenciaOperador.Empreendimentos.Any) Then
 
-                                        If dtoInadimplenciaOperador.Empreendimentos.Any(Function(emp) emp.CodEmp = empresa AndAlso emp.CodObra = obra) Then
+                                        If dtoInadimplenciaOperador.Empreendimentos.Any(Function(emp) emp.Empresa = empresa AndAlso emp.Obra = obra) Then
                                             .Exclusivo = True
                                         End If
                                     Else
@@ -375,7 +375,7 @@ Partial Public Class GerIntegracaoSPC
 
             ' True as soon as any operator record lists this Matricula; operators with no users
             ' never count.
-            If dtoInadimplenciaOperador.Usuarios.Any(Function(user) user.Matricula = usuario) Then
+            If dtoInadimplenciaOperador.Usuarios.Any(Function(user) user.Login = usuario) Then
                 Return True
             End If
 

@@ -79,14 +79,14 @@ Partial Public Class GerIntegracaoSPC : Implements IDisposable
         ' Quotes are doubled so that the list stays inside the SQL string literal passed to
         ' fn_ListEmpObr.
         retVal.Joins.Add("SELECT * FROM fn_ListEmpObr('" + Replace(listaEmpObr, "'", "''") + "',',')", "EmpObras", DAL.JoinParameter.enumJoinType.InnerJoin, True)
-        retVal.Joins("EmpObras").Empresa_cven.JoinColumn = Repositorio.VCR.ColumnNames.Empresa
-        retVal.Joins("EmpObras").Obra_CVen.JoinColumn = Repositorio.VCR.ColumnNames.Obra
+        retVal.Joins("EmpObras").Empresa_cven.JoinColumn = "Empresa"
+        retVal.Joins("EmpObras").Obra_CVen.JoinColumn = "Obra"
       End If
 
       retVal.Joins.Add("ContasReceber", DAL.JoinParameter.enumJoinType.InnerJoin)
-      retVal.Joins("ContasReceber").Empresa_cven.JoinColumn = Repositorio.CRR.ColumnNames.Empresa_prc
-      retVal.Joins("ContasReceber").Obra_CVen.JoinColumn = Repositorio.CRR.ColumnNames.Obra_prc
-      retVal.Joins("ContasReceber").Num_CVen.JoinColumn = Repositorio.CRR.ColumnNames.NumVend_prc
+      retVal.Joins("ContasReceber").Empresa_cven.JoinColumn = Repositorio.ContasReceber.ColumnNames.Empresa_prc
+      retVal.Joins("ContasReceber").Obra_CVen.JoinColumn = Repositorio.ContasReceber.ColumnNames.Obra_prc
+      retVal.Joins("ContasReceber").Num_CVen.JoinColumn = Repositorio.ContasReceber.ColumnNames.NumVend_prc
 
       ' Neither flag set filters on Tipo_Cven 0 only, with no join to Vendas.
       If Not filtrarPorTitularPrincipal And Not filtrarPorAvalista Then
@@ -94,19 +94,19 @@ Partial Public Class GerIntegracaoSPC : Implements IDisposable
         retVal.Where.Tipo_Cven.Value = 0
       ElseIf filtrarPorTitularPrincipal And filtrarPorAvalista Then
         retVal.Joins.Add("Vendas", DAL.JoinParameter.enumJoinType.InnerJoin)
-        retVal.Joins("Vendas").Empresa_cven.JoinColumn = Repositorio.CVP.ColumnNames.Empresa_ven
-        retVal.Joins("Vendas").Obra_CVen.JoinColumn = Repositorio.CVP.ColumnNames.Obra_ven
-        retVal.Joins("Vendas").Num_CVen.JoinColumn = Repositorio.CVP.ColumnNames.Num_ven
+        retVal.Joins("Vendas").Empresa_cven.JoinColumn = Repositorio.Vendas.ColumnNames.Empresa_ven
+        retVal.Joins("Vendas").Obra_CVen.JoinColumn = Repositorio.Vendas.ColumnNames.Obra_ven
+        retVal.Joins("Vendas").Num_CVen.JoinColumn = Repositorio.Vendas.ColumnNames.Num_ven
         retVal.Where.Tipo_Cven.Operator = DAL.WhereParameter.Operand.In
         retVal.Where.Tipo_Cven.Value = "0, 2"
       Else
         If filtrarPorTitularPrincipal Then
           retVal.Joins.Add("Vendas", DAL.JoinParameter.enumJoinType.InnerJoin)
-          retVal.Joins("Vendas").Empresa_cven.JoinColumn = Repositorio.CVP.ColumnNames.Empresa_ven
-          retVal.Joins("Vendas").Obra_CVen.JoinColumn = Repositorio.CVP.ColumnNames.Obra_ven
-          retVal.Joins("Vendas").Num_CVen.JoinColumn = Repositorio.CVP.ColumnNames.Num_ven
+          retVal.Joins("Vendas").Empresa_cven.JoinColumn = Repositorio.Vendas.ColumnNames.Empresa_ven
+          retVal.Joins("Vendas").Obra_CVen.JoinColumn = Repositorio.Vendas.ColumnNames.Obra_ven
+          retVal.Joins("Vendas").Num_CVen.JoinColumn = Repositorio.Vendas.ColumnNames.Num_ven
           ' This extra join column requires the customer to be the sale's own Cliente_ven.
-          retVal.Joins("Vendas").Cliente_CVen.JoinColumn = Repositorio.CVP.ColumnNames.Cliente_ven
+          retVal.Joins("Vendas").Cliente_CVen.JoinColumn = Repositorio.Vendas.ColumnNames.Cliente_ven
           retVal.Where.Tipo_Cven.Operator = DAL.WhereParameter.Operand.Equal
           retVal.Where.Tipo_Cven.Value = 0
         End If

@@ -327,7 +327,7 @@ Partial Public Class GerIntegracaoSPC
 
             ' The parcel's company must be one of the companies linked to this configuration.
             If configuracaoInadimplencia.Empresas Is Nothing OrElse configuracaoInadimplencia.Empresas.Count = 0 OrElse
-               Not configuracaoInadimplencia.Empresas.Any(Function(emp) emp.Empresa = oParcela.Empresa) Then
+               Not configuracaoInadimplencia.Empresas.Any(Function(emp) emp.Id = oParcela.Empresa) Then
                 resultado.LimparMensagem()
                 mensagem = String.Format("{0} A empresa da parcela não possui configuração de integração vinculada!.", mensagem)
                 resultado.LimparMensagem()

@@ -119,7 +119,7 @@ Public Class GerItemMenuModuloEmpresa
     ''' </summary>
     Public Overloads Function Descriptografar(ByVal valor As String) As String
         Try
-            Return Utils.Criptografia.DescriptografarSenhaUAU(valor)
+            Return UAU.Utils.Criptografia.DescriptografarSenhaUAU(valor)
         Catch ex As Exception
             Throw ex
         End Try
@@ -127,7 +127,7 @@ Public Class GerItemMenuModuloEmpresa
 
     Public Overloads Function Criptografar(ByVal valor As String) As String
         Try
-            Return Utils.Criptografia.CriptografaSenhaUAU(valor)
+            Return UAU.Utils.Criptografia.CriptografaSenhaUAU(valor)
         Catch ex As Exception
             Throw ex
         End Try

@@ -1690,6 +1690,11 @@ Public Class GerItensCotacao
         ''' action on the item (Acao of ItensCot_tempInfo); held in memory only.
         ''' </summary>
         Public Property NumReq_temp() As Integer
+        ''' <summary>
+        ''' The order item the item's edited links (ItemPedSI Item_pedsi) are matched by; held in
+        ''' memory only.
+        ''' </summary>
+        Public Property NumItemPedido() As Integer
         Public Property Acao() As Byte
         Public Property numAcordoCorporativo() As Integer
             Get

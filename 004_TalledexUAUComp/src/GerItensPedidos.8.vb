@@ -70,7 +70,7 @@ Partial Public Class GerItensPedidos
                         Case 0
                             'Para fins de validação se considerar valor 0,01
                             dtoAprovacaoPedidoMaterial = New DtoDadosAprovacaoPedidoCompra
-                            dtoAprovacaoPedidoMaterial.Acao = Comp.Aprovacao.Enumeradores.EnAcao.Aprovacao
+                            dtoAprovacaoPedidoMaterial.Acao = Comp.EnAcao.Aprovacao
                             dtoAprovacaoPedidoMaterial.CodigoDaEmpresa = CShort(item.EmpresaItem)
                             dtoAprovacaoPedidoMaterial.CodigoDaObra = item.ObraItem
                             dtoAprovacaoPedidoMaterial.Insumo = item.CodItem
@@ -90,7 +90,7 @@ Partial Public Class GerItensPedidos
                         Case 1
 
                             dtoAprovacaoPedidoServico = New DtoDadosAprovacaoServico
-                            dtoAprovacaoPedidoServico.Acao = Comp.Aprovacao.Enumeradores.EnAcao.Aprovacao
+                            dtoAprovacaoPedidoServico.Acao = Comp.EnAcao.Aprovacao
                             dtoAprovacaoPedidoServico.CodigoDaEmpresa = CShort(item.EmpresaItem)
                             dtoAprovacaoPedidoServico.CodigoDaObra = item.ObraItem
                             dtoAprovacaoPedidoServico.NumeroDoServico = item.CodItem

@@ -373,7 +373,7 @@ Public Class GerJornadaDeTrabalho
                 ' Without buscarTodos, the list is split on the 12x36 type: only that type when
                 ' somenteJornada12x36 is set, and every other type when it is not.
                 With Jornada
-                    .Query.AddOrderBy(JornadaTrabalhoColumns.NumJorn_JorTr, WhereParameter.Dir.ASC)
+                    .Query.AddOrderBy(JornadaTrabalho.ColumnNames.NumJorn_JorTr, WhereParameter.Dir.ASC)
                     'Filtra pelo tipo de jornada 12x36
                     .Where.TipoJornada_JorTr.Value = EnJornadaTrabalho.Jornada12X36
                     .Where.TipoJornada_JorTr.Operator = If(somenteJornada12x36, WhereParameter.Operand.Igual, WhereParameter.Operand.Diferente)
@@ -485,7 +485,7 @@ Public Class GerJornadaDeTrabalho
 
                 ' Lists journeys whose type belongs to the group, with the discontinued type 1
                 ' hidden; the codes are joined with commas for the IN operand.
-                .Query.AddOrderBy(JornadaTrabalhoColumns.NumJorn_JorTr, WhereParameter.Dir.ASC)
+                .Query.AddOrderBy(JornadaTrabalho.ColumnNames.NumJorn_JorTr, WhereParameter.Dir.ASC)
 
                 'Filtra pelos tipos de jornada do grupo
                 .Where.TipoJornada_JorTr.Value = MensagemUtil.RetornarItensVetorSeparador(RetornarFiltroTipoSJornadas(grupoTipoJornada, True), ",", "")
@@ -524,7 +524,7 @@ Public Class GerJornadaDeTrabalho
     Public Function ConsultaQuadroDeHorario(ByVal blnNovo As Boolean) As HorarioTrabalho
         Try
             Dim Horario As New Repositorio.HorarioTrabalho
-            Horario.Query.AddOrderBy(Repositorio.HorarioTrabalhoColumns.Num_HorTr, WhereParameter.Dir.ASC)
+            Horario.Query.AddOrderBy(Repositorio.HorarioTrabalho.ColumnNames.Num_HorTr, WhereParameter.Dir.ASC)
             ' Same never-true '0' = '1' clause as in BuscaJornadaTrabalho: with blnNovo the load
             ' returns no rows.
             If blnNovo Then
@@ -606,22 +606,22 @@ Public Class GerJornadaDeTrabalho
 
         Try
             With rs
-                .Query.AddResultColumn(JornadaTrabalhoColumns.DurIntervaloHor_JorTr)
-                .Query.AddResultColumn(JornadaTrabalhoColumns.DescTipoJornada_JorTr)
-                .Query.AddResultColumn(JornadaTrabalhoColumns.EntraJornada_JorTr)
-                .Query.AddResultColumn(JornadaTrabalhoColumns.SaidaJornada_JorTr)
-                .Query.AddResultColumn(JornadaTrabalhoColumns.InicioIntervalo_JorTr)
-                .Query.AddResultColumn(JornadaTrabalhoColumns.TerminoIntervalo_JorTr)
+                .Query.AddResultColumn(JornadaTrabalho.ColumnNames.DurIntervaloHor_JorTr)
+                .Query.AddResultColumn(JornadaTrabalho.ColumnNames.DescTipoJornada_JorTr)
+                .Query.AddResultColumn(JornadaTrabalho.ColumnNames.EntraJornada_JorTr)
+                .Query.AddResultColumn(JornadaTrabalho.ColumnNames.SaidaJornada_JorTr)
+                .Query.AddResultColumn(JornadaTrabalho.ColumnNames.InicioIntervalo_JorTr)
+                .Query.AddResultColumn(JornadaTrabalho.ColumnNames.TerminoIntervalo_JorTr)
 
                 ' All week-row columns plus the journey times are returned, and the LEFT join
                 ' keeps days with no journey. Rows come ordered by day, from 1 (Monday) to 8
                 ' (variable day).
                 .Query.AddResultExpression(.QuerySource & ".*")
                 .Joins.Add("JornadaTrabalho", JoinParameter.enumJoinType.Left)
-                .Joins("JornadaTrabalho").NumJorTr_HorSF.JoinColumn = JornadaTrabalhoColumns.NumJorn_JorTr
+                .Joins("JornadaTrabalho").NumJorTr_HorSF.JoinColumn = JornadaTrabalho.ColumnNames.NumJorn_JorTr
 
                 .Where.NumHorTr_HorSF.Value = intQuadroHorario
-                .Query.AddOrderBy(HorarioSemanaFixaColumns.Dia_HorSF, WhereParameter.Dir.ASC)
+                .Query.AddOrderBy(HorarioSemanaFixa.ColumnNames.Dia_HorSF, WhereParameter.Dir.ASC)
 
 
                 .Query.Load()
@@ -649,13 +649,13 @@ Public Class GerJornadaDeTrabalho
         Try
 
             With rsFunc
-                .Query.AddResultColumn(CapacitacaoRHColumns.RegimeJornada_CapRh)
-                .Query.AddResultColumn(HorarioTrabalhoColumns.Num_HorTr)
-                .Query.AddResultColumn(HorarioTrabalhoColumns.Desc_HorTr)
+                .Query.AddResultColumn(CapacitacaoRH.ColumnNames.RegimeJornada_CapRh)
+                .Query.AddResultColumn(HorarioTrabalho.ColumnNames.Num_HorTr)
+                .Query.AddResultColumn(HorarioTrabalho.ColumnNames.Desc_HorTr)
                 ' INNER join: an employee without a schedule gets an empty recordset, not a row
                 ' with nulls.
                 .Joins.Add("HorarioTrabalho", JoinParameter.enumJoinType.Inner)
-                .Joins("HorarioTrabalho").NumHorTr_CapRh.JoinColumn = HorarioTrabalhoColumns.Num_HorTr
+                .Joins("HorarioTrabalho").NumHorTr_CapRh.JoinColumn = HorarioTrabalho.ColumnNames.Num_HorTr
                 .Where.Num_CapRH.Value = intCodFuncionario
                 .Query.Load()
                 Return .DefaultView
@@ -679,7 +679,7 @@ Public Class GerJornadaDeTrabalho
         Try
             rs = New Repositorio.HorarioSemanaFixa
             ' Descending by day, so variable-day rows (8) come first and Monday (1) comes last.
-            rs.Query.AddOrderBy(HorarioSemanaFixaColumns.Dia_HorSF, WhereParameter.Dir.DESC)
+            rs.Query.AddOrderBy(HorarioSemanaFixa.ColumnNames.Dia_HorSF, WhereParameter.Dir.DESC)
             rs.Query.Load()
             Return rs.DefaultView
         Catch ex As Exception
@@ -700,11 +700,11 @@ Public Class GerJornadaDeTrabalho
                 ' Top 1 by descending number gives the highest schedule number;
                 ' GravarQuadroHorario takes it as the number just inserted.
                 .Query.Top = 1
-                .Query.AddResultColumn(Repositorio.HorarioTrabalhoColumns.Num_HorTr)
-                .Query.AddOrderBy(HorarioTrabalhoColumns.Num_HorTr, WhereParameter.Dir.DESC)
+                .Query.AddResultColumn(Repositorio.HorarioTrabalho.ColumnNames.Num_HorTr)
+                .Query.AddOrderBy(HorarioTrabalho.ColumnNames.Num_HorTr, WhereParameter.Dir.DESC)
 
                 .Query.Load()
-                Return .DefaultView.Fields(HorarioTrabalhoColumns.Num_HorTr).Value
+                Return .DefaultView.Fields(HorarioTrabalho.ColumnNames.Num_HorTr).Value
             End With
         Catch ex As Exception
             Throw
@@ -724,11 +724,11 @@ Public Class GerJornadaDeTrabalho
                 ' Highest journey number in the master table, read the same way as the schedule
                 ' number.
                 .Query.Top = 1
-                .Query.AddResultColumn(JornadaTrabalhoColumns.NumJorn_JorTr)
-                .Query.AddOrderBy(JornadaTrabalhoColumns.NumJorn_JorTr, WhereParameter.Dir.DESC)
+                .Query.AddResultColumn(JornadaTrabalho.ColumnNames.NumJorn_JorTr)
+                .Query.AddOrderBy(JornadaTrabalho.ColumnNames.NumJorn_JorTr, WhereParameter.Dir.DESC)
 
                 .Query.Load()
-                Return .DefaultView.Fields(JornadaTrabalhoColumns.NumJorn_JorTr).Value
+                Return .DefaultView.Fields(JornadaTrabalho.ColumnNames.NumJorn_JorTr).Value
             End With
         Catch ex As Exception
             Throw
@@ -753,8 +753,8 @@ Public Class GerJornadaDeTrabalho
 
                 ' Top 1 is enough, because only the existence of a row matters.
                 rs.Query.Top = 1
-                rs.Query.AddResultColumn(Repositorio.CapacitacaoRHColumns.NumHorTr_CapRh)
-                rs.Query.AddOrderBy(CapacitacaoRHColumns.NumHorTr_CapRh, WhereParameter.Dir.DESC)
+                rs.Query.AddResultColumn(Repositorio.CapacitacaoRH.ColumnNames.NumHorTr_CapRh)
+                rs.Query.AddOrderBy(CapacitacaoRH.ColumnNames.NumHorTr_CapRh, WhereParameter.Dir.DESC)
 
                 rs.Where.NumHorTr_CapRh.Value = intCodQuadHorario
 
@@ -789,7 +789,7 @@ Public Class GerJornadaDeTrabalho
             rs = New Repositorio.HorarioSemanaFixa
             With rs
 
-                rs.Query.AddResultColumn(Repositorio.HorarioSemanaFixaColumns.NumJorTr_HorSF)
+                rs.Query.AddResultColumn(Repositorio.HorarioSemanaFixa.ColumnNames.NumJorTr_HorSF)
                 rs.Where.NumJorTr_HorSF.Value = intCodJornada
 
                 rs.Query.Load()
@@ -819,7 +819,7 @@ Public Class GerJornadaDeTrabalho
             With rs
 
                 ' True when at least one company holds a copy of this journey number.
-                rs.Query.AddResultColumn(JornadaTrabalhoEmpColumns.NumJorn_JorTrEmp)
+                rs.Query.AddResultColumn(JornadaTrabalhoEmp.ColumnNames.NumJorn_JorTrEmp)
                 rs.Where.NumJorn_JorTrEmp.Value = intCodJornada
 
                 rs.Query.Load()
@@ -1060,7 +1060,7 @@ Public Class GerJornadaDeTrabalho
                 End If
 
                 'Salvar o campo null caso o número seja menor ou igual a 0#
-                If Not .IsColumnNull(JornadaTrabalhoColumns.VariacaoSaida_JorTr) AndAlso .VariacaoSaida_JorTr <= 0 Then
+                If Not .IsColumnNull(JornadaTrabalho.ColumnNames.VariacaoSaida_JorTr) AndAlso .VariacaoSaida_JorTr <= 0 Then
                     .SetColumnNull(.ColumnNames.VariacaoSaida_JorTr)
                 End If
 
@@ -1115,7 +1115,7 @@ Public Class GerJornadaDeTrabalho
 
                 'Caso esteja vazia, será salva com campo NULO, e se não for imprime no relatório.
                 If String.IsNullOrEmpty(Trim(.HorarioTrabalho.DescReduzida_HorTr)) Then
-                    .HorarioTrabalho.SetColumnNull(HorarioTrabalhoColumns.DescReduzida_HorTr)
+                    .HorarioTrabalho.SetColumnNull(HorarioTrabalho.ColumnNames.DescReduzida_HorTr)
                 Else
                     .HorarioTrabalho.DescReduzida_HorTr = MetodosGerais.TrocarCaracteresEspeciais(.HorarioTrabalho.DescReduzida_HorTr)
                 End If
@@ -1123,20 +1123,20 @@ Public Class GerJornadaDeTrabalho
 
                 'Caso esteja vazia, será salva com campo NULO, e se não for imprime no relatório.
                 If String.IsNullOrEmpty(Trim(.HorarioTrabalho.RegimeRevezamento_HorTr)) Then
-                    .HorarioTrabalho.SetColumnNull(HorarioTrabalhoColumns.RegimeRevezamento_HorTr)
+                    .HorarioTrabalho.SetColumnNull(HorarioTrabalho.ColumnNames.RegimeRevezamento_HorTr)
                 Else
                     .HorarioTrabalho.RegimeRevezamento_HorTr = MetodosGerais.TrocarCaracteresEspeciais(.HorarioTrabalho.RegimeRevezamento_HorTr)
                 End If
 
                 If String.IsNullOrEmpty(.HorarioTrabalho.Observacao_HorTr) Then
-                    .HorarioTrabalho.SetColumnNull(HorarioTrabalhoColumns.Observacao_HorTr)
+                    .HorarioTrabalho.SetColumnNull(HorarioTrabalho.ColumnNames.Observacao_HorTr)
                 Else
                     .HorarioTrabalho.Observacao_HorTr = MetodosGerais.TrocarCaracteresEspeciais(.HorarioTrabalho.Observacao_HorTr)
                 End If
 
                 'Caso esteja valor padrão do dropdown -1
                 If .HorarioTrabalho.HorNoturDiaria_HorTr = -1 Then
-                    .HorarioTrabalho.SetColumnNull(HorarioTrabalhoColumns.HorNoturDiaria_HorTr)
+                    .HorarioTrabalho.SetColumnNull(HorarioTrabalho.ColumnNames.HorNoturDiaria_HorTr)
                 End If
 
                 'Validações de regras para os dias de semana
@@ -1170,7 +1170,7 @@ Public Class GerJornadaDeTrabalho
                                 End If
                             Else
                                 'Se o status do dia for Compensado ou Descanso não deve permitir vincular a jornada
-                                horario.SetColumnNull(HorarioSemanaFixaColumns.NumJorTr_HorSF)
+                                horario.SetColumnNull(HorarioSemanaFixa.ColumnNames.NumJorTr_HorSF)
                             End If
 
                     End Select
@@ -1498,23 +1498,23 @@ Public Class GerJornadaDeTrabalho
                     ' Unlike the fields above, interval type and journey type are left unset,
                     ' rather than set to null, when the master has none; the same applies to the
                     ' two variations below.
-                    If Not rs.IsColumnNull(JornadaTrabalhoColumns.TipoIntervalo_JorTr) Then
+                    If Not rs.IsColumnNull(JornadaTrabalho.ColumnNames.TipoIntervalo_JorTr) Then
                         info.TipoIntervalo_JorTrEmp = rs.TipoIntervalo_JorTr
                     End If
 
-                    If Not rs.IsColumnNull(JornadaTrabalhoColumns.TipoJornada_JorTr) Then
+                    If Not rs.IsColumnNull(JornadaTrabalho.ColumnNames.TipoJornada_JorTr) Then
                         info.TipoJornada_JorTrEmp = rs.TipoJornada_JorTr
                     End If
 
                 End With
 
 
-                If Not rs.IsColumnNull(JornadaTrabalhoColumns.VariacaoEntrada_JorTr) Then
+                If Not rs.IsColumnNull(JornadaTrabalho.ColumnNames.VariacaoEntrada_JorTr) Then
                     info.VariacaoEntrada_JorTrEmp = rs.VariacaoEntrada_JorTr
                 End If
 
 
-                If Not rs.IsColumnNull(JornadaTrabalhoColumns.VariacaoSaida_JorTr) Then
+                If Not rs.IsColumnNull(JornadaTrabalho.ColumnNames.VariacaoSaida_JorTr) Then
                     info.VariacaoSaida_JorTrEmp = rs.VariacaoSaida_JorTr
                 End If
 
@@ -1789,36 +1789,36 @@ Public Class GerJornadaDeTrabalho
 
                 ' INNER join: company copies whose company row is missing are left out. blnNovo
                 ' adds the '0' = '1' clause, which gives the column layout with no rows.
-                .Query.AddResultColumn(EmpColumns.Codigo_emp)
-                .Query.AddResultColumn(EmpColumns.Desc_emp)
-                .Query.AddResultColumn(JornadaTrabalhoEmpColumns.NumJorn_JorTrEmp)
-                .Query.AddResultColumn(JornadaTrabalhoEmpColumns.CodEmp_JorTrEmp)
-                .Query.AddResultColumn(JornadaTrabalhoEmpColumns.Desc_JorTrEmp)
-                .Query.AddResultColumn(JornadaTrabalhoEmpColumns.TipoJornada_JorTrEmp)
-                .Query.AddResultColumn(JornadaTrabalhoEmpColumns.DescTipoJornada_JorTrEmp)
-                .Query.AddResultColumn(JornadaTrabalhoEmpColumns.EntraJornada_JorTrEmp)
-                .Query.AddResultColumn(JornadaTrabalhoEmpColumns.SaidaJornada_JorTrEmp)
+                .Query.AddResultColumn(Empresas.ColumnNames.Codigo_emp)
+                .Query.AddResultColumn(Empresas.ColumnNames.Desc_emp)
+                .Query.AddResultColumn(JornadaTrabalhoEmp.ColumnNames.NumJorn_JorTrEmp)
+                .Query.AddResultColumn(JornadaTrabalhoEmp.ColumnNames.CodEmp_JorTrEmp)
+                .Query.AddResultColumn(JornadaTrabalhoEmp.ColumnNames.Desc_JorTrEmp)
+                .Query.AddResultColumn(JornadaTrabalhoEmp.ColumnNames.TipoJornada_JorTrEmp)
+                .Query.AddResultColumn(JornadaTrabalhoEmp.ColumnNames.DescTipoJornada_JorTrEmp)
+                .Query.AddResultColumn(JornadaTrabalhoEmp.ColumnNames.EntraJornada_JorTrEmp)
+                .Query.AddResultColumn(JornadaTrabalhoEmp.ColumnNames.SaidaJornada_JorTrEmp)
 
-                .Query.AddResultColumn(JornadaTrabalhoEmpColumns.DurJornadaHor_JorTrEmp)
-                .Query.AddResultColumn(JornadaTrabalhoEmpColumns.VariacaoEntrada_JorTrEmp)
-                .Query.AddResultColumn(JornadaTrabalhoEmpColumns.VariacaoSaida_JorTrEmp)
+                .Query.AddResultColumn(JornadaTrabalhoEmp.ColumnNames.DurJornadaHor_JorTrEmp)
+                .Query.AddResultColumn(JornadaTrabalhoEmp.ColumnNames.VariacaoEntrada_JorTrEmp)
+                .Query.AddResultColumn(JornadaTrabalhoEmp.ColumnNames.VariacaoSaida_JorTrEmp)
 
-                .Query.AddResultColumn(JornadaTrabalhoEmpColumns.DurJornadaMin_JorTrEmp)
-                .Query.AddResultColumn(JornadaTrabalhoEmpColumns.TipoIntervalo_JorTrEmp)
-                .Query.AddResultColumn(JornadaTrabalhoEmpColumns.InicioIntervalo_JorTrEmp)
-                .Query.AddResultColumn(JornadaTrabalhoEmpColumns.TerminoIntervalo_JorTrEmp)
-                .Query.AddResultColumn(JornadaTrabalhoEmpColumns.DurIntervaloHor_JorTrEmp)
-                .Query.AddResultColumn(JornadaTrabalhoEmpColumns.DurIntervaloMin_JorTrEmp)
-                .Query.AddResultColumn(JornadaTrabalhoEmpColumns.DataAlt_JorTrEmp)
-                .Query.AddResultColumn(JornadaTrabalhoEmpColumns.UsrAlt_JorTrEmp)
-                .Query.AddResultColumn(JornadaTrabalhoEmpColumns.PerHorFlexivel_JorTrEmp)
+                .Query.AddResultColumn(JornadaTrabalhoEmp.ColumnNames.DurJornadaMin_JorTrEmp)
+                .Query.AddResultColumn(JornadaTrabalhoEmp.ColumnNames.TipoIntervalo_JorTrEmp)
+                .Query.AddResultColumn(JornadaTrabalhoEmp.ColumnNames.InicioIntervalo_JorTrEmp)
+                .Query.AddResultColumn(JornadaTrabalhoEmp.ColumnNames.TerminoIntervalo_JorTrEmp)
+                .Query.AddResultColumn(JornadaTrabalhoEmp.ColumnNames.DurIntervaloHor_JorTrEmp)
+                .Query.AddResultColumn(JornadaTrabalhoEmp.ColumnNames.DurIntervaloMin_JorTrEmp)
+                .Query.AddResultColumn(JornadaTrabalhoEmp.ColumnNames.DataAlt_JorTrEmp)
+                .Query.AddResultColumn(JornadaTrabalhoEmp.ColumnNames.UsrAlt_JorTrEmp)
+                .Query.AddResultColumn(JornadaTrabalhoEmp.ColumnNames.PerHorFlexivel_JorTrEmp)
 
-                .Query.AddResultColumn(JornadaTrabalhoEmpColumns.DataInicio_JorTrEmp)
-                .Query.AddResultColumn(JornadaTrabalhoEmpColumns.DataTermino_JorTrEmp)
+                .Query.AddResultColumn(JornadaTrabalhoEmp.ColumnNames.DataInicio_JorTrEmp)
+                .Query.AddResultColumn(JornadaTrabalhoEmp.ColumnNames.DataTermino_JorTrEmp)
 
                 .Joins.Add("Empresas", JoinParameter.enumJoinType.Inner)
-                .Joins("Empresas").CodEmp_JorTrEmp.JoinColumn = EmpColumns.Codigo_emp
-                .Query.AddOrderBy(JornadaTrabalhoEmpColumns.NumJorn_JorTrEmp, WhereParameter.Dir.ASC)
+                .Joins("Empresas").CodEmp_JorTrEmp.JoinColumn = Empresas.ColumnNames.Codigo_emp
+                .Query.AddOrderBy(JornadaTrabalhoEmp.ColumnNames.NumJorn_JorTrEmp, WhereParameter.Dir.ASC)
 
                 If blnNovo Then
                     .Query.AddWhereParemeter(WhereParameter.Conj.And, "0", SqlDbType.VarChar, WhereParameter.Operand.Igual, "1")
@@ -1953,33 +1953,33 @@ Public Class GerJornadaDeTrabalho
             rs = New Repositorio.JornadaTrabalhoEmp
             With rs
                 'Parâmetros utilizados para não carregar as colunas desmarcadas da grid
-                .Query.AddResultColumn(JornadaTrabalhoEmpColumns.NumJorn_JorTrEmp)
-                .Query.AddResultColumn(JornadaTrabalhoEmpColumns.DataAlt_JorTrEmp)
-                .Query.AddResultColumn(JornadaTrabalhoEmpColumns.DataInicio_JorTrEmp)
-                .Query.AddResultColumn(JornadaTrabalhoEmpColumns.DataTermino_JorTrEmp)
-                .Query.AddResultColumn(JornadaTrabalhoEmpColumns.DescTipoJornada_JorTrEmp)
-                .Query.AddResultColumn(JornadaTrabalhoEmpColumns.Desc_JorTrEmp)
-                .Query.AddResultColumn(JornadaTrabalhoEmpColumns.DurIntervaloHor_JorTrEmp)
-                .Query.AddResultColumn(JornadaTrabalhoEmpColumns.DurIntervaloMin_JorTrEmp)
-                .Query.AddResultColumn(JornadaTrabalhoEmpColumns.DurJornadaHor_JorTrEmp)
-                .Query.AddResultColumn(JornadaTrabalhoEmpColumns.DurJornadaMin_JorTrEmp)
-                .Query.AddResultColumn(JornadaTrabalhoEmpColumns.EntraJornada_JorTrEmp)
-                .Query.AddResultColumn(JornadaTrabalhoEmpColumns.InicioIntervalo_JorTrEmp)
-                .Query.AddResultColumn(JornadaTrabalhoEmpColumns.NumJorn_JorTrEmp)
-                .Query.AddResultColumn(JornadaTrabalhoEmpColumns.PerHorFlexivel_JorTrEmp)
-                .Query.AddResultColumn(JornadaTrabalhoEmpColumns.SaidaJornada_JorTrEmp)
-                .Query.AddResultColumn(JornadaTrabalhoEmpColumns.TerminoIntervalo_JorTrEmp)
-                .Query.AddResultColumn(JornadaTrabalhoEmpColumns.TipoIntervalo_JorTrEmp)
-                .Query.AddResultColumn(JornadaTrabalhoEmpColumns.TipoJornada_JorTrEmp)
-                .Query.AddResultColumn(JornadaTrabalhoEmpColumns.UsrAlt_JorTrEmp)
-                .Query.AddResultColumn(JornadaTrabalhoEmpColumns.VariacaoEntrada_JorTrEmp)
-                .Query.AddResultColumn(JornadaTrabalhoEmpColumns.VariacaoSaida_JorTrEmp)
-                .Query.AddResultColumn(JornadaTrabalhoEmpColumns.CodEmp_JorTrEmp)
-                .Query.AddResultColumn(EmpColumns.Desc_emp)
+                .Query.AddResultColumn(JornadaTrabalhoEmp.ColumnNames.NumJorn_JorTrEmp)
+                .Query.AddResultColumn(JornadaTrabalhoEmp.ColumnNames.DataAlt_JorTrEmp)
+                .Query.AddResultColumn(JornadaTrabalhoEmp.ColumnNames.DataInicio_JorTrEmp)
+                .Query.AddResultColumn(JornadaTrabalhoEmp.ColumnNames.DataTermino_JorTrEmp)
+                .Query.AddResultColumn(JornadaTrabalhoEmp.ColumnNames.DescTipoJornada_JorTrEmp)
+                .Query.AddResultColumn(JornadaTrabalhoEmp.ColumnNames.Desc_JorTrEmp)
+                .Query.AddResultColumn(JornadaTrabalhoEmp.ColumnNames.DurIntervaloHor_JorTrEmp)
+                .Query.AddResultColumn(JornadaTrabalhoEmp.ColumnNames.DurIntervaloMin_JorTrEmp)
+                .Query.AddResultColumn(JornadaTrabalhoEmp.ColumnNames.DurJornadaHor_JorTrEmp)
+                .Query.AddResultColumn(JornadaTrabalhoEmp.ColumnNames.DurJornadaMin_JorTrEmp)
+                .Query.AddResultColumn(JornadaTrabalhoEmp.ColumnNames.EntraJornada_JorTrEmp)
+                .Query.AddResultColumn(JornadaTrabalhoEmp.ColumnNames.InicioIntervalo_JorTrEmp)
+                .Query.AddResultColumn(JornadaTrabalhoEmp.ColumnNames.NumJorn_JorTrEmp)
+                .Query.AddResultColumn(JornadaTrabalhoEmp.ColumnNames.PerHorFlexivel_JorTrEmp)
+                .Query.AddResultColumn(JornadaTrabalhoEmp.ColumnNames.SaidaJornada_JorTrEmp)
+                .Query.AddResultColumn(JornadaTrabalhoEmp.ColumnNames.TerminoIntervalo_JorTrEmp)
+                .Query.AddResultColumn(JornadaTrabalhoEmp.ColumnNames.TipoIntervalo_JorTrEmp)
+                .Query.AddResultColumn(JornadaTrabalhoEmp.ColumnNames.TipoJornada_JorTrEmp)
+                .Query.AddResultColumn(JornadaTrabalhoEmp.ColumnNames.UsrAlt_JorTrEmp)
+                .Query.AddResultColumn(JornadaTrabalhoEmp.ColumnNames.VariacaoEntrada_JorTrEmp)
+                .Query.AddResultColumn(JornadaTrabalhoEmp.ColumnNames.VariacaoSaida_JorTrEmp)
+                .Query.AddResultColumn(JornadaTrabalhoEmp.ColumnNames.CodEmp_JorTrEmp)
+                .Query.AddResultColumn(Empresas.ColumnNames.Desc_emp)
 
 
                 .Joins.Add("Empresas", JoinParameter.enumJoinType.Left)
-                .Joins("Empresas").CodEmp_JorTrEmp.JoinColumn = EmpColumns.Codigo_emp
+                .Joins("Empresas").CodEmp_JorTrEmp.JoinColumn = Empresas.ColumnNames.Codigo_emp
 
                 ' The journey number must match, and the company must be in strEmpresas, a
                 ' comma-separated list passed to the IN operand as given.
@@ -2015,35 +2015,35 @@ Public Class GerJornadaDeTrabalho
             With rs
 
                 'Parâmetros utilizados para não carregar as colunas desmarcadas da grid
-                .Query.AddResultColumn(HistoricoJornTrabEmpColumns.Num_HJornTrabEmp)
-                .Query.AddResultColumn(HistoricoJornTrabEmpColumns.DataAlt_HJornTrabEmp)
-                .Query.AddResultColumn(HistoricoJornTrabEmpColumns.DataInicio_HJornTrabEmp)
-                .Query.AddResultColumn(HistoricoJornTrabEmpColumns.DataTermino_HJornTrabEmp)
-                .Query.AddResultColumn(HistoricoJornTrabEmpColumns.DescTipoJornada_HJornTrabEmp)
-                .Query.AddResultColumn(HistoricoJornTrabEmpColumns.Desc_HJornTrabEmp)
-                .Query.AddResultColumn(HistoricoJornTrabEmpColumns.DurIntervaloHor_HJornTrabEmp)
-                .Query.AddResultColumn(HistoricoJornTrabEmpColumns.DurIntervaloMin_HJornTrabEmp)
-                .Query.AddResultColumn(HistoricoJornTrabEmpColumns.DurJornadaHor_HJornTrabEmp)
-                .Query.AddResultColumn(HistoricoJornTrabEmpColumns.DurJornadaMin_HJornTrabEmp)
-                .Query.AddResultColumn(HistoricoJornTrabEmpColumns.EntraJornada_HJornTrabEmp)
-                .Query.AddResultColumn(HistoricoJornTrabEmpColumns.InicioIntervalo_HJornTrabEmp)
-                .Query.AddResultColumn(HistoricoJornTrabEmpColumns.NumJorn_HJornTrabEmp)
-                .Query.AddResultColumn(HistoricoJornTrabEmpColumns.PerHorFlexivel_HJornTrabEmp)
-                .Query.AddResultColumn(HistoricoJornTrabEmpColumns.SaidaJornada_HJornTrabEmp)
-                .Query.AddResultColumn(HistoricoJornTrabEmpColumns.TerminoIntervalo_HJornTrabEmp)
-                .Query.AddResultColumn(HistoricoJornTrabEmpColumns.TipoIntervalo_HJornTrabEmp)
-                .Query.AddResultColumn(HistoricoJornTrabEmpColumns.TipoJornada_HJornTrabEmp)
-                .Query.AddResultColumn(HistoricoJornTrabEmpColumns.UsrAlt_HJornTrabEmp)
-                .Query.AddResultColumn(HistoricoJornTrabEmpColumns.VariacaoEntrada_HJornTrabEmp)
-                .Query.AddResultColumn(HistoricoJornTrabEmpColumns.VariacaoSaida_HJornTrabEmp)
-                .Query.AddResultColumn(HistoricoJornTrabEmpColumns.CodEmp_HJornTrabEmp)
-                .Query.AddResultColumn(HistoricoJornTrabEmpColumns.Acao_HJornTrabEmp)
-                .Query.AddResultColumn(HistoricoJornTrabEmpColumns.CodEvento_HJornTrabEmp)
-                .Query.AddResultColumn(EmpColumns.Desc_emp)
+                .Query.AddResultColumn(HistoricoJornTrabEmp.ColumnNames.Num_HJornTrabEmp)
+                .Query.AddResultColumn(HistoricoJornTrabEmp.ColumnNames.DataAlt_HJornTrabEmp)
+                .Query.AddResultColumn(HistoricoJornTrabEmp.ColumnNames.DataInicio_HJornTrabEmp)
+                .Query.AddResultColumn(HistoricoJornTrabEmp.ColumnNames.DataTermino_HJornTrabEmp)
+                .Query.AddResultColumn(HistoricoJornTrabEmp.ColumnNames.DescTipoJornada_HJornTrabEmp)
+                .Query.AddResultColumn(HistoricoJornTrabEmp.ColumnNames.Desc_HJornTrabEmp)
+                .Query.AddResultColumn(HistoricoJornTrabEmp.ColumnNames.DurIntervaloHor_HJornTrabEmp)
+                .Query.AddResultColumn(HistoricoJornTrabEmp.ColumnNames.DurIntervaloMin_HJornTrabEmp)
+                .Query.AddResultColumn(HistoricoJornTrabEmp.ColumnNames.DurJornadaHor_HJornTrabEmp)
+                .Query.AddResultColumn(HistoricoJornTrabEmp.ColumnNames.DurJornadaMin_HJornTrabEmp)
+                .Query.AddResultColumn(HistoricoJornTrabEmp.ColumnNames.EntraJornada_HJornTrabEmp)
+                .Query.AddResultColumn(HistoricoJornTrabEmp.ColumnNames.InicioIntervalo_HJornTrabEmp)
+                .Query.AddResultColumn(HistoricoJornTrabEmp.ColumnNames.NumJorn_HJornTrabEmp)
+                .Query.AddResultColumn(HistoricoJornTrabEmp.ColumnNames.PerHorFlexivel_HJornTrabEmp)
+                .Query.AddResultColumn(HistoricoJornTrabEmp.ColumnNames.SaidaJornada_HJornTrabEmp)
+                .Query.AddResultColumn(HistoricoJornTrabEmp.ColumnNames.TerminoIntervalo_HJornTrabEmp)
+                .Query.AddResultColumn(HistoricoJornTrabEmp.ColumnNames.TipoIntervalo_HJornTrabEmp)
+                .Query.AddResultColumn(HistoricoJornTrabEmp.ColumnNames.TipoJornada_HJornTrabEmp)
+                .Query.AddResultColumn(HistoricoJornTrabEmp.ColumnNames.UsrAlt_HJornTrabEmp)
+                .Query.AddResultColumn(HistoricoJornTrabEmp.ColumnNames.VariacaoEntrada_HJornTrabEmp)
+                .Query.AddResultColumn(HistoricoJornTrabEmp.ColumnNames.VariacaoSaida_HJornTrabEmp)
+                .Query.AddResultColumn(HistoricoJornTrabEmp.ColumnNames.CodEmp_HJornTrabEmp)
+                .Query.AddResultColumn(HistoricoJornTrabEmp.ColumnNames.Acao_HJornTrabEmp)
+                .Query.AddResultColumn(HistoricoJornTrabEmp.ColumnNames.CodEvento_HJornTrabEmp)
+                .Query.AddResultColumn(Empresas.ColumnNames.Desc_emp)
 
 
                 .Joins.Add("Empresas", JoinParameter.enumJoinType.Left)
-                .Joins("Empresas").CodEmp_HJornTrabEmp.JoinColumn = EmpColumns.Codigo_emp
+                .Joins("Empresas").CodEmp_HJornTrabEmp.JoinColumn = Empresas.ColumnNames.Codigo_emp
 
                 ' Also narrowed to a single history number; the company list goes to the IN
                 ' operand as given.
@@ -2137,11 +2137,11 @@ Public Class GerJornadaDeTrabalho
             With rsHoras
                 ' Highest journey number across all companies, not per company.
                 .Query.Top = 1
-                .Query.AddResultColumn(JornadaTrabalhoEmpColumns.NumJorn_JorTrEmp)
-                .Query.AddOrderBy(JornadaTrabalhoEmpColumns.NumJorn_JorTrEmp, WhereParameter.Dir.DESC)
+                .Query.AddResultColumn(JornadaTrabalhoEmp.ColumnNames.NumJorn_JorTrEmp)
+                .Query.AddOrderBy(JornadaTrabalhoEmp.ColumnNames.NumJorn_JorTrEmp, WhereParameter.Dir.DESC)
 
                 .Query.Load()
-                Return .DefaultView.Fields(JornadaTrabalhoEmpColumns.NumJorn_JorTrEmp).Value
+                Return .DefaultView.Fields(JornadaTrabalhoEmp.ColumnNames.NumJorn_JorTrEmp).Value
             End With
         Catch ex As Exception
             Throw
@@ -2168,8 +2168,8 @@ Public Class GerJornadaDeTrabalho
                 ' Identical to VerificaFuncionarioPossuiQuadroHorario; employees are not filtered
                 ' by company.
                 rs.Query.Top = 1
-                rs.Query.AddResultColumn(Repositorio.CapacitacaoRHColumns.NumHorTr_CapRh)
-                rs.Query.AddOrderBy(CapacitacaoRHColumns.NumHorTr_CapRh, WhereParameter.Dir.DESC)
+                rs.Query.AddResultColumn(Repositorio.CapacitacaoRH.ColumnNames.NumHorTr_CapRh)
+                rs.Query.AddOrderBy(CapacitacaoRH.ColumnNames.NumHorTr_CapRh, WhereParameter.Dir.DESC)
 
                 rs.Where.NumHorTr_CapRh.Value = intCodQuadHorario
 
@@ -2207,7 +2207,7 @@ Public Class GerJornadaDeTrabalho
 
                 ' Same check as VerificaJornadaEmQuadroHorario: week rows refer to journeys by
                 ' number only, so no company filter applies.
-                rs.Query.AddResultColumn(Repositorio.HorarioSemanaFixaColumns.NumJorTr_HorSF)
+                rs.Query.AddResultColumn(Repositorio.HorarioSemanaFixa.ColumnNames.NumJorTr_HorSF)
                 rs.Where.NumJorTr_HorSF.Value = intCodJornada
 
                 rs.Query.Load()
@@ -2244,7 +2244,7 @@ Public Class GerJornadaDeTrabalho
 
                 ' True when any company holds a copy of the journey; same query as
                 ' VerificaJornadaEmEmpresas.
-                rs.Query.AddResultColumn(Repositorio.JornadaTrabalhoEmpColumns.NumJorn_JorTrEmp)
+                rs.Query.AddResultColumn(Repositorio.JornadaTrabalhoEmp.ColumnNames.NumJorn_JorTrEmp)
                 rs.Where.NumJorn_JorTrEmp.Value = intCodJornada
 
                 rs.Query.Load()
@@ -2309,7 +2309,7 @@ Public Class GerJornadaDeTrabalho
                 ' Latest by history number, not by start date, and rows with action 3 are
                 ' included. Returns Nothing when the journey has no history in that company.
                 .Query.Top = 1
-                .Query.AddOrderBy(HistoricoJornTrabEmpColumns.Num_HJornTrabEmp, WhereParameter.Dir.DESC)
+                .Query.AddOrderBy(HistoricoJornTrabEmp.ColumnNames.Num_HJornTrabEmp, WhereParameter.Dir.DESC)
                 .Where.NumJorn_HJornTrabEmp.Value = NumeroJornada
                 .Where.CodEmp_HJornTrabEmp.Value = CodigoEmpresa
                 .Query.Load()
@@ -2334,7 +2334,7 @@ Public Class GerJornadaDeTrabalho
                 ' Same lookup as ConsultarUltimoHistoricoJornadaEmpresa, but rows with action 3
                 ' are skipped.
                 .Query.Top = 1
-                .Query.AddOrderBy(HistoricoJornTrabEmpColumns.Num_HJornTrabEmp, WhereParameter.Dir.DESC)
+                .Query.AddOrderBy(HistoricoJornTrabEmp.ColumnNames.Num_HJornTrabEmp, WhereParameter.Dir.DESC)
                 .Where.NumJorn_HJornTrabEmp.Value = NumeroJornada
                 .Where.CodEmp_HJornTrabEmp.Value = CodigoEmpresa
                 .Where.Acao_HJornTrabEmp.Value = 3
@@ -2411,7 +2411,7 @@ Public Class GerJornadaDeTrabalho
                     .Where.Acao_HJornTrabEmp.Value = 3
                 End If
 
-                .Query.AddOrderBy(HistoricoJornTrabEmpColumns.Num_HJornTrabEmp, WhereParameter.Dir.DESC)
+                .Query.AddOrderBy(HistoricoJornTrabEmp.ColumnNames.Num_HJornTrabEmp, WhereParameter.Dir.DESC)
                 .Query.Load()
             End With
 

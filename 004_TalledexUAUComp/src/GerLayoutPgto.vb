@@ -265,8 +265,8 @@ Public Class GerLayoutPgto
                 .Query.AddResultColumn(Repositorio.Bancos.ColumnNames.Nome_banco)
                 ' Bank-level rows have no company or account, so these columns are filled with 0
                 ' and an empty string.
-                .Query.AddResultColumn("0", Repositorio.Bancos.ColumnNames.Codigo_emp)
-                .Query.AddResultColumn("''", Repositorio.Bancos.ColumnNames.Conta_banco)
+                .Query.AddResultColumn("0", Repositorio.Empresas.ColumnNames.Codigo_emp)
+                .Query.AddResultColumn("''", Repositorio.CCorrente.ColumnNames.Conta_banco)
 
                 .Joins.Add("BancoPagamentoEletronico", JoinParameter.enumJoinType.Inner)
                 .Joins("BancoPagamentoEletronico").Numero_banco.JoinColumn = Repositorio.BancoPagamentoEletronico.ColumnNames.Banco_bpe

@@ -169,7 +169,7 @@ Public Class GerLicencasUau
             ' BDSGQ reads WLSGQ from ConfGeralSGQ, and any other name reads WLUAU from ConfGeral.
             ' The setting is stored encrypted, and an empty one gives "0".
             Dim configGerais As String = If(bancoDadosUtilizado.ToUpper() = "BDSGQ", objConfiguracoes.ConsultarConfigGerais("ConfGeralSGQ", "WLSGQ", ""), objConfiguracoes.ConsultarConfigGerais("ConfGeral", "WLUAU", ""))
-            Dim licencas As String = If(configGerais <> "", Utils.Criptografia.DescriptografarSenhaUAU(configGerais), "0")
+            Dim licencas As String = If(configGerais <> "", UAU.Utils.Criptografia.DescriptografarSenhaUAU(configGerais), "0")
 
             Return licencas
         Catch ex As Exception

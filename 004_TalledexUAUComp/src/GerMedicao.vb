@@ -89,6 +89,25 @@ Public Class GerMedicao
         objVinc.Delete(medicao, contrato, empresa, numAdiant)
     End Sub
 
+    ''' <summary>
+    ''' Deletes the measurement's installment links; a processo or parcela of 0 takes every
+    ''' process or installment of the measurement.
+    ''' </summary>
+    Public Function ExcluirParcProcMedicao(ByVal empresa As Short, ByVal contrato As Integer, ByVal medicao As Integer, ByVal processo As Integer, ByVal parcela As Integer) As ResultadoExecucao
+        Dim resultado As New ResultadoExecucao
+        Dim objParc As New ParcProcMedicao
+        With objParc
+            .Where.Empresa_Proc.Value = empresa
+            .Where.Contrato_Proc.Value = contrato
+            .Where.CodMed_Proc.Value = medicao
+            If processo <> 0 Then .Where.Num_Proc.Value = processo
+            If parcela <> 0 Then .Where.NumParc_Proc.Value = parcela
+            .Query.DeleteFromQuery("AND")
+        End With
+        resultado.Sucesso = True
+        Return resultado
+    End Function
+
     Public Sub GravarParcProcMedicao(ByVal parcela As ParcProcMedicaoInfo)
         Dim objParc As New ParcProcMedicao
         objParc.Insert(parcela)

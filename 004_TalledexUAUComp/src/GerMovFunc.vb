@@ -1647,7 +1647,7 @@ Public Class GerMovFunc
             rep = New Repositorio.MovFunc
             With rep
                 .Where.NumCapRH_MovF.Value = NumeroCapacitacao
-                .Query.AddOrderBy(Repositorio.MovFuncColumns.Num_MovF, WhereParameter.Dir.DESC)
+                .Query.AddOrderBy(Repositorio.MovFunc.ColumnNames.Num_MovF, WhereParameter.Dir.DESC)
                 .Query.Load("AND")
             End With
 
@@ -1887,7 +1887,7 @@ Public Class GerMovFunc
                     infoMovFuncLic = MontaInfoMovFuncLic(infoLicFunc, infoMovFunc)
                     InserirMovFuncLic(infoMovFuncLic)
                     'insere ocorrencia início do afastamento
-                    InserirOcorrenciaAfastamento(infoLicFunc, infoMovFunc, TipoOcorrenciaFicha.InicioAfastamento, strUsuarioLogado)
+                    InserirOcorrenciaAfastamento(infoLicFunc, infoMovFunc, Enumeradores.TipoOcorrencia.LicencaMaternidade, strUsuarioLogado)
                 Else
                     'chama exclusão para remover membros invalidados, caso existam
                     VerificaNecessidadeExclusaoMovFunc(repMovFuncLic, infoLicFunc, TipoAcao.DataInicioAfastamento)
@@ -1899,7 +1899,7 @@ Public Class GerMovFunc
                     ' occurrence at or before that month were deleted.
                     AlteraMovFunc(infoMovFunc)
                     'atualiza ocorrência
-                    AlteraOcorrenciaAfastamento(infoLicFunc, infoMovFunc.Num_MovF, TipoOcorrenciaFicha.InicioAfastamento, strUsuarioLogado)
+                    AlteraOcorrenciaAfastamento(infoLicFunc, infoMovFunc.Num_MovF, Enumeradores.TipoOcorrencia.LicencaMaternidade, strUsuarioLogado)
                 End If
                 RepFichaMovFunc = Nothing
                 infoMovFunc = Nothing
@@ -1936,7 +1936,7 @@ Public Class GerMovFunc
                         AlteraMovFunc(infoMovFunc)
                     End If
 
-                    InserirOcorrenciaAfastamento(infoLicFunc, infoMovFunc, TipoOcorrenciaFicha.TerminoDoAfastamento, strUsuarioLogado)
+                    InserirOcorrenciaAfastamento(infoLicFunc, infoMovFunc, Enumeradores.TipoOcorrencia.Retorno, strUsuarioLogado)
                     infoMovFunc = Nothing
                     infoMovFuncLic = Nothing
                 End If
@@ -1984,7 +1984,7 @@ Public Class GerMovFunc
                             'exclusão anterior - somente se passar nas duas condições para alteração
                             infoMovFunc = New Repositorio.MovFuncInfo
                             infoMovFunc = MontaInfoMovFunc(infoLicFunc, intNumMovInicioAfastamento, intMesdeInicio, False, 170)
-                            ExcluiOcorrenciaAfastamento(infoLicFunc, infoMovFunc, TipoOcorrenciaFicha.TerminoDoAfastamento, strUsuarioLogado)
+                            ExcluiOcorrenciaAfastamento(infoLicFunc, infoMovFunc, Enumeradores.TipoOcorrencia.Retorno, strUsuarioLogado)
                             infoMovFunc = Nothing
 
                             'inserção do FIM de afastamento no mês novo
@@ -1997,7 +1997,7 @@ Public Class GerMovFunc
                             InserirMovFunc(infoMovFunc)
                             infoMovFuncLic = MontaInfoMovFuncLic(infoLicFunc, infoMovFunc)
                             InserirMovFuncLic(infoMovFuncLic)
-                            InserirOcorrenciaAfastamento(infoLicFunc, infoMovFunc, TipoOcorrenciaFicha.TerminoDoAfastamento, strUsuarioLogado)
+                            InserirOcorrenciaAfastamento(infoLicFunc, infoMovFunc, Enumeradores.TipoOcorrencia.Retorno, strUsuarioLogado)
                             infoMovFunc = Nothing
                             infoMovFuncLic = Nothing
 
@@ -2012,7 +2012,7 @@ Public Class GerMovFunc
 
                             infoMovFuncLic = MontaInfoMovFuncLic(infoLicFunc, infoMovFunc)
 
-                            ExcluiOcorrenciaAfastamento(infoLicFunc, infoMovFunc, TipoOcorrenciaFicha.TerminoDoAfastamento, strUsuarioLogado)
+                            ExcluiOcorrenciaAfastamento(infoLicFunc, infoMovFunc, Enumeradores.TipoOcorrencia.Retorno, strUsuarioLogado)
                             ExcluiMovFuncLic(infoMovFuncLic)
                             ExcluirMovFunc(infoMovFunc)
 
@@ -2022,7 +2022,7 @@ Public Class GerMovFunc
                             infoMovFunc = New Repositorio.MovFuncInfo
 
                             infoMovFunc = MontaInfoMovFunc(infoLicFunc, intNumMovInicioAfastamento, intMesdeInicio, False, 170)
-                            InserirOcorrenciaAfastamento(infoLicFunc, infoMovFunc, TipoOcorrenciaFicha.TerminoDoAfastamento, strUsuarioLogado)
+                            InserirOcorrenciaAfastamento(infoLicFunc, infoMovFunc, Enumeradores.TipoOcorrencia.Retorno, strUsuarioLogado)
 
                             infoMovFunc = Nothing
                         End If
@@ -2040,7 +2040,7 @@ Public Class GerMovFunc
                         ' Reached when the return day changed without the return month
                         ' crossing the start month. The end occurrence is found through its
                         ' link on the start entry and its text is refreshed.
-                        AlteraOcorrenciaAfastamento(infoLicFunc, intNumMovInicioAfastamento, TipoOcorrenciaFicha.TerminoDoAfastamento, strUsuarioLogado)
+                        AlteraOcorrenciaAfastamento(infoLicFunc, intNumMovInicioAfastamento, Enumeradores.TipoOcorrencia.Retorno, strUsuarioLogado)
                     End If
 
                     ' When neither return month equals the start month, the end entry keeps
@@ -2052,7 +2052,7 @@ Public Class GerMovFunc
                         infoMovFunc = MontaInfoMovFunc(infoLicFunc, intNumMovFimAfastamento, intFimDeMes, False, 170)
                         infoMovFunc.MesMov_MovF = MetodosGerais.RetornaInicioFimMes(Enumeradores.TipoDataRetorno.InicioMes, infoLicFunc.DataRet_LF)
                         AlteraMovFunc(infoMovFunc)
-                        AlteraOcorrenciaAfastamento(infoLicFunc, infoMovFunc.Num_MovF, TipoOcorrenciaFicha.TerminoDoAfastamento, strUsuarioLogado)
+                        AlteraOcorrenciaAfastamento(infoLicFunc, infoMovFunc.Num_MovF, Enumeradores.TipoOcorrencia.Retorno, strUsuarioLogado)
                         infoMovFunc = Nothing
                     End If
                 End If
@@ -2076,13 +2076,13 @@ Public Class GerMovFunc
                         infoMovFuncLic = MontaInfoMovFuncLic(infoLicFunc, infoMovFunc)
 
                         'excluí ocorrências do dia
-                        ExcluiOcorrenciaAfastamento(infoLicFunc, infoMovFunc, TipoOcorrenciaFicha.TerminoDoAfastamento, strUsuarioLogado)
+                        ExcluiOcorrenciaAfastamento(infoLicFunc, infoMovFunc, Enumeradores.TipoOcorrencia.Retorno, strUsuarioLogado)
                         ExcluiMovFuncLic(infoMovFuncLic)
                         ExcluirMovFunc(infoMovFunc)
                     Else
                         infoMovFunc = MontaInfoMovFunc(infoLicFunc, intNumMovInicioAfastamento, intMesdeInicio, False, 170)
                         AlteraMovFunc(infoMovFunc)
-                        ExcluiOcorrenciaAfastamento(infoLicFunc, infoMovFunc, TipoOcorrenciaFicha.TerminoDoAfastamento, strUsuarioLogado)
+                        ExcluiOcorrenciaAfastamento(infoLicFunc, infoMovFunc, Enumeradores.TipoOcorrencia.Retorno, strUsuarioLogado)
                     End If
 
                     infoMovFunc = Nothing
@@ -2367,8 +2367,8 @@ Public Class GerMovFunc
 
             ' infoMovFunc carries only the Num_MovF set before the loop, so both occurrences
             ' link to the first entry of the first month.
-            InserirOcorrenciaAfastamento(oLicFunc, infoMovFunc, TipoOcorrenciaFicha.InicioAfastamento, UsuarioLogado)
-            InserirOcorrenciaAfastamento(oLicFunc, infoMovFunc, TipoOcorrenciaFicha.TerminoDoAfastamento, UsuarioLogado)
+            InserirOcorrenciaAfastamento(oLicFunc, infoMovFunc, Enumeradores.TipoOcorrencia.LicencaMaternidade, UsuarioLogado)
+            InserirOcorrenciaAfastamento(oLicFunc, infoMovFunc, Enumeradores.TipoOcorrencia.Retorno, UsuarioLogado)
 
         Catch ex As Exception
             Throw ex
@@ -2711,10 +2711,10 @@ Public Class GerMovFunc
         Dim strDescOcorrencia As String
 
         Try
-            If bytTipoOcorrencia = TipoOcorrenciaFicha.InicioAfastamento Then
+            If bytTipoOcorrencia = Enumeradores.TipoOcorrencia.LicencaMaternidade Then
                 strDescOcorrencia = String.Format("INICIO DO AFASTAMENTO: {0} - {1}", FormatDateTime(oLicFunc.DataIni_LF, DateFormat.ShortDate), repMotivoLic.Descricao_MotL)
             Else
-                bytTipoOcorrencia = TipoOcorrenciaFicha.TerminoDoAfastamento
+                bytTipoOcorrencia = Enumeradores.TipoOcorrencia.Retorno
                 strDescOcorrencia = String.Format("TERMINO DO AFASTAMENTO: {0} - {1}", FormatDateTime(oLicFunc.DataRet_LF, DateFormat.ShortDate), repMotivoLic.Descricao_MotL)
             End If
 
@@ -2786,12 +2786,12 @@ Public Class GerMovFunc
             repMovFuncLic.Where.NumMot_Mfl.Value = intNumMot
 
             repMovFuncLic.Joins.Add("MovFunc")
-            repMovFuncLic.Joins("MovFunc").NumCapRH_Mfl.JoinColumn = Repositorio.MovFuncColumns.NumCapRH_MovF
-            repMovFuncLic.Joins("MovFunc").NumMovF_Mfl.JoinColumn = Repositorio.MovFuncColumns.Num_MovF
+            repMovFuncLic.Joins("MovFunc").NumCapRH_Mfl.JoinColumn = Repositorio.MovFunc.ColumnNames.NumCapRH_MovF
+            repMovFuncLic.Joins("MovFunc").NumMovF_Mfl.JoinColumn = Repositorio.MovFunc.ColumnNames.Num_MovF
 
             ' Ordering by MesMov lets GravaMovimentacaoAfastamento and
             ' VerificaNecessidadeExclusaoMovFunc treat row 0 as the start-month entry.
-            repMovFuncLic.Query.AddOrderBy(Repositorio.MovFuncColumns.MesMov_MovF)
+            repMovFuncLic.Query.AddOrderBy(Repositorio.MovFunc.ColumnNames.MesMov_MovF)
             repMovFuncLic.Query.Load("AND")
 
             Return repMovFuncLic
@@ -2820,21 +2820,21 @@ Public Class GerMovFunc
             ' of the start month, and the return month gets 0.
             If oLicFuncInfo.GetValueColumn("DataRet_LF") = #12:00:00 AM# Then
                 'Caso não tenha data de retorno, então usa último dia do mês como parâmetro para cálculo
-                intQtdeMesInicio = gerLicFunc.RetornarDiasNaoTrabalhadosPorAfastamento_INSS(oLicFuncInfo.NumCapRH_LF, oLicFuncInfo.DataIni_LF, MetodosGerais.RetornaInicioFimMes(Enumeradores.TipoDataRetorno.FinalMes, oLicFuncInfo.DataIni_LF))
+                intQtdeMesInicio = gerLicFunc.RetornarDiasNaoTrabalhadosPorAfastamento_INSS(oLicFuncInfo.NumCapRH_LF, oLicFuncInfo.DataIni_LF, MetodosGerais.RetornaInicioFimMes(Enumeradores.TipoDataRetorno.FinalMes, oLicFuncInfo.DataIni_LF), 0, "", False, False)
             Else
                 ' Same month: the non-worked days run from start to return and all go to index
                 ' 0.
                 If MetodosGerais.RetornaInicioFimMes(Enumeradores.TipoDataRetorno.InicioMes, oLicFuncInfo.DataRet_LF) = MetodosGerais.RetornaInicioFimMes(Enumeradores.TipoDataRetorno.InicioMes, oLicFuncInfo.DataIni_LF) Then
                     'ainda que data de retorno iguais, o fato da troca de dia causou uma diferença na quantidade de dias não trabalhados
                     'é necessário gravar corretamente no mesmo mês
-                    intQtdeMesInicio = gerLicFunc.RetornarDiasNaoTrabalhadosPorAfastamento_INSS(oLicFuncInfo.NumCapRH_LF, oLicFuncInfo.DataIni_LF, oLicFuncInfo.DataRet_LF)
+                    intQtdeMesInicio = gerLicFunc.RetornarDiasNaoTrabalhadosPorAfastamento_INSS(oLicFuncInfo.NumCapRH_LF, oLicFuncInfo.DataIni_LF, oLicFuncInfo.DataRet_LF, 0, "", False, False)
                 Else
                     'caso ainda seja meses diferentes a retirada de dias entre ambas diferenças é calculada separadamente
-                    intQtdeMesInicio = gerLicFunc.RetornarDiasNaoTrabalhadosPorAfastamento_INSS(oLicFuncInfo.NumCapRH_LF, oLicFuncInfo.DataIni_LF, MetodosGerais.RetornaInicioFimMes(Enumeradores.TipoDataRetorno.FinalMes, oLicFuncInfo.DataIni_LF))
+                    intQtdeMesInicio = gerLicFunc.RetornarDiasNaoTrabalhadosPorAfastamento_INSS(oLicFuncInfo.NumCapRH_LF, oLicFuncInfo.DataIni_LF, MetodosGerais.RetornaInicioFimMes(Enumeradores.TipoDataRetorno.FinalMes, oLicFuncInfo.DataIni_LF), 0, "", False, False)
                     ' Different months: index 0 runs from the start to the end of the start
                     ' month, and index 1 from the first day of the return month to the return
                     ' date.
-                    intQtdeMesFim = gerLicFunc.RetornarDiasNaoTrabalhadosPorAfastamento_INSS(oLicFuncInfo.NumCapRH_LF, MetodosGerais.RetornaInicioFimMes(Enumeradores.TipoDataRetorno.InicioMes, oLicFuncInfo.DataRet_LF), oLicFuncInfo.DataRet_LF)
+                    intQtdeMesFim = gerLicFunc.RetornarDiasNaoTrabalhadosPorAfastamento_INSS(oLicFuncInfo.NumCapRH_LF, MetodosGerais.RetornaInicioFimMes(Enumeradores.TipoDataRetorno.InicioMes, oLicFuncInfo.DataRet_LF), oLicFuncInfo.DataRet_LF, 0, "", False, False)
                 End If
             End If
             intQuantidade(0) = intQtdeMesInicio
@@ -2901,7 +2901,7 @@ Public Class GerMovFunc
 
             NumFicha = 0
             If repFichaMovFunc.RowCount > 0 Then
-                NumFicha = repFichaMovFunc.GetColumn(Repositorio.FichaMovFuncColumns.NumFicha_FicMov)
+                NumFicha = repFichaMovFunc.GetColumn(Repositorio.FichaMovFunc.ColumnNames.NumFicha_FicMov)
             End If
 
             Return NumFicha
@@ -3322,10 +3322,10 @@ Public Class GerMovFunc
                 End If
 
                 'proximas informações necessárias na gravação de movimentação mensal
-                .NumCapRH = CInt(rep.GetColumn(Repositorio.CapacitacaoRHColumns.Num_CapRH))
-                .CodPessoa = CInt(rep.GetColumn(Repositorio.CapacitacaoRHColumns.CodPes_CapRH))
-                .ObraLotacao = CStr(rep.GetColumn(Repositorio.CapacitacaoRHColumns.Obra_CapRH))
-                .Semana = If(rep.GetColumn(Repositorio.CapacitacaoRHColumns.TipoSal_CapRh) = CByte(5), 1, 0)
+                .NumCapRH = CInt(rep.GetColumn(Repositorio.CapacitacaoRH.ColumnNames.Num_CapRH))
+                .CodPessoa = CInt(rep.GetColumn(Repositorio.CapacitacaoRH.ColumnNames.CodPes_CapRH))
+                .ObraLotacao = CStr(rep.GetColumn(Repositorio.CapacitacaoRH.ColumnNames.Obra_CapRH))
+                .Semana = If(rep.GetColumn(Repositorio.CapacitacaoRH.ColumnNames.TipoSal_CapRh) = CByte(5), 1, 0)
 
                 'valida número matrícula 
                 'verifica se existe funcionário válido para a empresa informado
@@ -3346,14 +3346,14 @@ Public Class GerMovFunc
                     End If
 
                     'pesquisa se é rubrica de provisão/devolução do eConsignado, controlada internamente
-                    If (repProvDesc.Fields(Repositorio.ProvDescColumns.CodProvDesc_PD).Value = enumProventoDesconto.ProvisaoDoeConsignado.Codigo) Or (repProvDesc.Fields(Repositorio.ProvDescColumns.CodProvDesc_PD).Value = enumProventoDesconto.DevolucaoProvisaoDoeConsignado.Codigo) Or (repProvDesc.Fields(Repositorio.ProvDescColumns.CodProvDesc_PD).Value = enumProventoDesconto.ProvisaoDoeConsignadoFolha.Codigo) Then
+                    If (repProvDesc.Fields(Repositorio.ProvDesc.ColumnNames.CodProvDesc_PD).Value = enumProventoDesconto.ProvisaoDoeConsignado.Codigo) Or (repProvDesc.Fields(Repositorio.ProvDesc.ColumnNames.CodProvDesc_PD).Value = enumProventoDesconto.DevolucaoProvisaoDoeConsignado.Codigo) Or (repProvDesc.Fields(Repositorio.ProvDesc.ColumnNames.CodProvDesc_PD).Value = enumProventoDesconto.ProvisaoDoeConsignadoFolha.Codigo) Then
                         ' The eConsignado provision and devolution rubrics are refused.
                         resultado.AddMensagem("Rubrica [" & .CodigoRubrica & "] não pode ser gravada, pois trata-se de uma rubrica interna para provisão/devolução de valores referentes ao eConsignado.")
                         Return resultado
                     End If
 
                     'troca valor atribuido como quantidade para valor
-                    If repProvDesc.Fields(Repositorio.ProvDescColumns.QtdeValor_PD).Value = "V" Then
+                    If repProvDesc.Fields(Repositorio.ProvDesc.ColumnNames.QtdeValor_PD).Value = "V" Then
                         ' For a rubric marked "V", the file's single number is moved from
                         ' Quantidade to Valor and the quantity set to 0. This keeps the
                         ' value-or-quantity rule.
@@ -3455,7 +3455,7 @@ Public Class GerMovFunc
         rep = geral.ConsultarFuncPorEmpresaObraMatricula(empresa, "", matricula)
         ' When no employee matches, the company, code, site and name stay at 0 or empty.
         If rep.RowCount > 0 Then
-            Dim repCapac = geral.ConsultarCapacitacaoRH(CInt(rep.GetColumn(Repositorio.CapacitacaoRHColumns.Num_CapRH)))
+            Dim repCapac = geral.ConsultarCapacitacaoRH(CInt(rep.GetColumn(Repositorio.CapacitacaoRH.ColumnNames.Num_CapRH)))
             codigoEmpresa = repCapac.Empresa_CapRH
             codigoFuncionario = repCapac.CodPes_CapRH
             codigoObra = repCapac.Obra_CapRH

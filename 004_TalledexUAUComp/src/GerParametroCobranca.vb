@@ -84,7 +84,7 @@ Public Class GerParametroCobranca
         Dim oParametroCobrancaInfo As New ParametroCobranca
         oParametroCobrancaInfo = MontaObjetoParametroCobrancaConsulta()
         oParametroCobrancaInfo.Where.Num_pcb.Value = NumChave
-        oParametroCobrancaInfo.Where.AtInat_pcb.Value = Pessoas.enumStatusInativo.Ativo
+        oParametroCobrancaInfo.Where.AtInat_pcb.Value = enumAtInat.Ativo
         oParametroCobrancaInfo.Where.Empresa_pcb.Value = Empresa
         oParametroCobrancaInfo.Query.Load("AND")
         ' True when at least one active row exists for the key and company.
@@ -201,7 +201,7 @@ Public Class GerParametroCobranca
             .Where.BancoCbc_pcb.Value = Talledex.Infra.GerEmpresa.enumCodigoBanco.Itau
             .Where.ContaBanco_pcb.Value = conta
             .Where.TipoCobrancaCbc_pcb.Value = 0
-            .Where.AtInat_pcb.Value = Pessoas.enumStatusInativo.Ativo
+            .Where.AtInat_pcb.Value = enumAtInat.Ativo
             .Where.Config08_pcb.Value = 1
             .Query.Load("AND")
             If .DefaultView.EOF = True Then Return 0

@@ -392,7 +392,7 @@ Public Class GerParametroFolha
                                                                   False)
 
         If Not String.IsNullOrEmpty(campos) Then
-            Dim UsuarioUAU As String = ContextoSeguranca.UsuarioUAU
+            Dim UsuarioUAU As String = UAUInfra.ContextoSeguranca.UsuarioUAU
             Dim tituloCampos As String = "Parametrizações anteriores:|Parametrizações atuais:"
             ' The title holds one heading for each of the two columns, before and after.
             Dim TextoComentario As String = gerCalculoFolha.DevolveMensagensEmColunas(String.Concat(vbCrLf, tituloCampos, vbCrLf, campos), "38;38", 190)
@@ -468,7 +468,7 @@ Public Class GerParametroFolha
     Public Sub GravaEventosParametroFolhaAlteracao(chaveEvento As String, descricaoEvento As String)
         Dim gerEvento As New GerEventos
         Dim evento = gerEvento.MontarInfoEventos(chaveEvento, "Parametro Folha", "Alteração",
-                                                      ContextoSeguranca.UsuarioUAU, "Parametro Folha",
+                                                      UAUInfra.ContextoSeguranca.UsuarioUAU, "Parametro Folha",
                                                       descricaoEvento)
         gerEvento.InserirEventos(evento)
 
@@ -503,7 +503,7 @@ Public Class GerParametroFolha
         Dim logUsoSistema As New GerLogUsoSistema
         Dim Registro As New GerRegistro
         Dim logUsoSistemaInfo As New LogUsoSistemaInfo("Folha",
-                                                       ContextoSeguranca.UsuarioUAU,
+                                                       UAUInfra.ContextoSeguranca.UsuarioUAU,
                                                        Now,
                                                        "Parâmetro Folha - " & recursoParametroFolha,
                                                        detalhe,

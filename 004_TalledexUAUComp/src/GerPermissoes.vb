@@ -534,7 +534,7 @@ Public Class GerPermissoes
         End Try
     End Function
 
-    Public Function PossuiPermissao(ByVal LoginUsuario As String, ByVal Empresa As Short, ByVal Obra As String, ByVal Programa As String, ByVal Permissao As EnumPermissaoUAU)
+    Public Function PossuiPermissao(ByVal LoginUsuario As String, ByVal Empresa As Short, ByVal Obra As String, ByVal Programa As String, ByVal Permissao As EnumPermissaoUAU) As Boolean
         Dim resultadoValidacao = New Seguranca.ValidadePermissao
         Try
             resultadoValidacao = UsuarioPossuiPermissao(LoginUsuario, Empresa, Obra, Programa, Permissao)

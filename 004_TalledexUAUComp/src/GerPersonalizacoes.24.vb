@@ -10,9 +10,9 @@ Partial Public Class GerPersonalizacoes
         Try
             ' The unit must be present in listaPer. FirstOrDefault gives Nothing otherwise, and
             ' the member access throws, which the Catch rethrows.
-            Dim existeVendidoUnid = listaPer.Where(Function(l) l.Empresa_unid = empresa And l.NumProd_unid = produto And l.NumPer_unid = numPer).FirstOrDefault.Vendido_unid
-            Dim campoQtdeUnid As String = listaPer.Where(Function(l) l.Empresa_unid = empresa And l.NumProd_unid = produto And l.NumPer_unid = numPer).FirstOrDefault.Qtde_unid
-            Dim objUnidPer = listaPer.Where(Function(l) l.Empresa_unid = empresa And l.NumProd_unid = produto And l.NumPer_unid = numPer).FirstOrDefault
+            Dim existeVendidoUnid = listaPer.Where(Function(l) l.Empresa_unid = empresa And l.Prod_unid = produto And l.NumPer_unid = numPer).FirstOrDefault.Vendido_unid
+            Dim campoQtdeUnid As String = listaPer.Where(Function(l) l.Empresa_unid = empresa And l.Prod_unid = produto And l.NumPer_unid = numPer).FirstOrDefault.Qtde_unid
+            Dim objUnidPer = listaPer.Where(Function(l) l.Empresa_unid = empresa And l.Prod_unid = produto And l.NumPer_unid = numPer).FirstOrDefault
 
 
             ' A sold or rented unit (Vendido_unid = 1) keeps its quantity. The text is compared as
@@ -67,7 +67,7 @@ Partial Public Class GerPersonalizacoes
                 tipoContratoUnid = objUnidDetalhe.TipoContrato_udt
             End If
 
-            existeVendidoUnid = listaPer.Where(Function(l) l.Empresa_unid = empresa And l.NumProd_unid = produto And l.NumPer_unid = numPer).FirstOrDefault.Vendido_unid
+            existeVendidoUnid = listaPer.Where(Function(l) l.Empresa_unid = empresa And l.Prod_unid = produto And l.NumPer_unid = numPer).FirstOrDefault.Vendido_unid
             If Not String.IsNullOrEmpty(valor) Then
 
                 With sql
@@ -201,7 +201,7 @@ Partial Public Class GerPersonalizacoes
         Dim oUnidPer As UnidadePer = New UnidadePer
 
         Try
-            Dim existeVendidoUnid = lista.Where(Function(l) l.Empresa_unid = empresa And l.NumProd_unid = produto And l.NumPer_unid = numPer).FirstOrDefault.Vendido_unid
+            Dim existeVendidoUnid = lista.Where(Function(l) l.Empresa_unid = empresa And l.Prod_unid = produto And l.NumPer_unid = numPer).FirstOrDefault.Vendido_unid
             valor = Trim(valor)
 
             If Not String.IsNullOrEmpty(valor) Then
@@ -332,7 +332,7 @@ Partial Public Class GerPersonalizacoes
         Try
             ' This is declared As Object, so the property set is late-bound. A unit missing from
             ' the list is skipped silently rather than raising an error.
-            Dim objUnidPer As Object = listaPer.FirstOrDefault(Function(l) l.Empresa_unid = empresa And l.NumProd_unid = produto And l.NumPer_unid = numPer)
+            Dim objUnidPer As Object = listaPer.FirstOrDefault(Function(l) l.Empresa_unid = empresa And l.Prod_unid = produto And l.NumPer_unid = numPer)
             If (objUnidPer IsNot Nothing) Then objUnidPer.Identificador_unid = valor
 
         Catch ex As Exception
@@ -344,7 +344,7 @@ Partial Public Class GerPersonalizacoes
 
         ' This lookup runs outside the Try. A missing unit surfaces only when a fraction is
         ' assigned.
-        Dim objUnidPer = listaPer.Where(Function(l) l.Empresa_unid = empresa And l.NumProd_unid = produto And l.NumPer_unid = numPer).FirstOrDefault
+        Dim objUnidPer = listaPer.Where(Function(l) l.Empresa_unid = empresa And l.Prod_unid = produto And l.NumPer_unid = numPer).FirstOrDefault
 
         Try
             If Not (Trim(valor) = "") Then

@@ -21,6 +21,20 @@ Public Class GerPlanejamento
     End Function
 
     ''' <summary>
+    ''' The input of the work loaded by its key (Cod_ins, Empresa_ins, Obra_ins); no row when the
+    ''' work has no such input.
+    ''' </summary>
+    Public Function ConsultarInsumosPorChave(ByVal empresa As Integer, ByVal obra As String, ByVal insumo As String) As Repositorio.Insumos
+        Dim oInsumos As New Repositorio.Insumos
+        Try
+            oInsumos.LoadByPrimaryKey(insumo, CShort(empresa), obra)
+            Return oInsumos
+        Catch ex As Exception
+            Throw
+        End Try
+    End Function
+
+    ''' <summary>
     ''' Every CompIns row of the work that plans the input in the month, whatever its service,
     ''' item, product and contract.
     ''' </summary>
@@ -35,6 +49,20 @@ Public Class GerPlanejamento
             End With
             oCompIns.Query.Load("AND")
             Return oCompIns
+        Catch ex As Exception
+            Throw
+        End Try
+    End Function
+
+    ''' <summary>
+    ''' The input of the work in the month, loaded by the InsumoMes key (CodIns_insm, Empresa_insm,
+    ''' Mes_insm, Obra_insm); no row when the input is not planned in that month.
+    ''' </summary>
+    Public Function ConsultarInsumoMesPorChave(ByVal empresa As Integer, ByVal obra As String, ByVal insumo As String, ByVal mes As Date) As Repositorio.InsumoMes
+        Dim oInsumoMes As New Repositorio.InsumoMes
+        Try
+            oInsumoMes.LoadByPrimaryKey(insumo, CShort(empresa), mes, obra)
+            Return oInsumoMes
         Catch ex As Exception
             Throw
         End Try

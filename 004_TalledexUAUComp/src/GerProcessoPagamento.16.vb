@@ -36,7 +36,7 @@ Partial Public Class GerProcessoPagamento
             valorTotalProcesso = ConsultarValorTotalProcesso(codEmpresa, codObra, numProcesso, somenteLeitura, valorParcProc, acrescParcProc, descParcProc, False)
 
             'Obtém valor vinculado em medição
-            valorVinculadoEmMedicao = objGerContratos.ConsultarValorVinculadoEmMedicaoPorProcesso(codEmpresa, codObra, numProcesso)
+            valorVinculadoEmMedicao = objGerContratos.BuscarTotalVincAdiantMedicao(codEmpresa, codObra, numProcesso)
 
             ' Only a positive linked amount is deducted. Zero or a negative value leaves the
             ' balance equal to the process total.
@@ -86,7 +86,7 @@ Partial Public Class GerProcessoPagamento
             valorTotalProcesso = ConsultarValorTotalProcesso(codEmpresa, codObra, numProcesso, 0, valorTotalParcProcOriginal, valorAcrescParcProcOriginal, valorDescParcProcOriginal, False)
 
             'Obtém valor vinculado em medição
-            valorVinculadoEmMedicao = objGerContratos.ConsultarValorVinculadoEmMedicaoPorProcesso(codEmpresa, codObra, numProcesso)
+            valorVinculadoEmMedicao = objGerContratos.BuscarTotalVincAdiantMedicao(codEmpresa, codObra, numProcesso)
 
             ' A missing container or a missing list is treated as an empty list, which adds 0 to
             ' the sums below.

@@ -354,7 +354,7 @@ Partial Public Class GerProcessoPagamento
 
             resultado.Sucesso = True
 
-        Catch ex As IO.IOException
+        Catch ex As IOException
             ' Captura o erro de acesso ao arquivo (ex: arquivo aberto em outro processo)
             resultado.Sucesso = False
             resultado.Mensagem = "Erro ao salvar o arquivo: " & ex.Message

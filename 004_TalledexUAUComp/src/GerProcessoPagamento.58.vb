@@ -28,7 +28,7 @@ Partial Public Class GerProcessoPagamento
         Dim strChaveLog As String
         Dim ActR As UAUADODB.Recordset
         Dim sql As New DAL.SqlClientEntity
-        Dim objgerAnexo As New Obras.Classes.GerAnexo
+        Dim objgerAnexo As New GerAnexo
         Dim objGerFinanceiro As New GerFinanceiro
         Dim objResultadoExecucao As New ResultadoExecucao
         Dim strProcessos As String = String.Empty
@@ -85,16 +85,16 @@ Partial Public Class GerProcessoPagamento
                             If ";01;06;07;03;05;08;10;".IndexOf(";" & ActR.Fields("TipoPagParc_Proc").Value.ToString & ";") > 0 Then
                                 ' The restriction key is "PESSOAS " followed by the person code.
                                 ' strMsg receives the reason when emission is blocked.
-                                If Not objgerAnexo.ValidarRestOcorrenciaVinculo(Obras.Classes.GerAnexo.EnumOcorrenciaRestricao.BloqueiaEmissaoPagamento, "PESSOAS " & Dbl(ActR.Fields("CodPesNovoBeneficiario_proc").Value), 0, strMsg) Then
+                                If Not objgerAnexo.ValidarRestOcorrenciaVinculo(GerAnexo.EnumOcorrenciaRestricao.BloqueiaEmissaoPagamento, "PESSOAS " & Dbl(ActR.Fields("CodPesNovoBeneficiario_proc").Value), 0, strMsg) Then
                                     Return $"O registro com chave: {strChaveLog}, retornou a seguinte mensagem: {strMsg}"
                                 End If
                             Else
-                                If Not objgerAnexo.ValidarRestOcorrenciaVinculo(Obras.Classes.GerAnexo.EnumOcorrenciaRestricao.BloqueiaEmissaoPagamento, "PESSOAS " & Dbl(ActR.Fields("CodForn_Proc").Value), 0, strMsg) Then
+                                If Not objgerAnexo.ValidarRestOcorrenciaVinculo(GerAnexo.EnumOcorrenciaRestricao.BloqueiaEmissaoPagamento, "PESSOAS " & Dbl(ActR.Fields("CodForn_Proc").Value), 0, strMsg) Then
                                     Return $"O registro com chave: {strChaveLog}, retornou a seguinte mensagem: {strMsg}"
                                 End If
                             End If
                         Else
-                            If Not objgerAnexo.ValidarRestOcorrenciaVinculo(Obras.Classes.GerAnexo.EnumOcorrenciaRestricao.BloqueiaEmissaoPagamento, "PESSOAS " & Dbl(ActR.Fields("CodForn_Proc").Value), 0, strMsg) Then
+                            If Not objgerAnexo.ValidarRestOcorrenciaVinculo(GerAnexo.EnumOcorrenciaRestricao.BloqueiaEmissaoPagamento, "PESSOAS " & Dbl(ActR.Fields("CodForn_Proc").Value), 0, strMsg) Then
                                 Return $"O registro com chave: {strChaveLog}, retornou a seguinte mensagem: {strMsg}"
                             End If
                         End If

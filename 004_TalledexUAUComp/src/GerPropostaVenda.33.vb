@@ -111,7 +111,7 @@ Partial Public Class GerPropostaVenda
                                     ' a 15-day shift give 27 Jan.
                                     .Add(PropostaVenda.Parameters.DataProposta_pven, DateAdd("D", numDiasDifDataProp, objDadosPropostaVenda.DataProposta_pven))
 
-                                    If objDadosPropostaVenda.IsColumnNull(PropostaVenda.Columns.DataFianca_pven.ToString()) Then
+                                    If objDadosPropostaVenda.IsColumnNull(PropostaVenda.ColumnNames.DataFianca_pven.ToString()) Then
                                         .Add(PropostaVenda.Parameters.DataFianca_pven, DBNull.Value)
                                     Else
                                         ' A null guarantee date stays null. A stored date moves up
@@ -121,7 +121,7 @@ Partial Public Class GerPropostaVenda
                                         .Add(PropostaVenda.Parameters.DataFianca_pven, IIf(objDadosPropostaVenda.DataFianca_pven < dtDataProp, dtDataProp, objDadosPropostaVenda.DataFianca_pven))
                                     End If
 
-                                    If objDadosPropostaVenda.IsColumnNull(PropostaVenda.Columns.DataVencSegIncendio_pven.ToString()) Then
+                                    If objDadosPropostaVenda.IsColumnNull(PropostaVenda.ColumnNames.DataVencSegIncendio_pven.ToString()) Then
                                         .Add(PropostaVenda.Parameters.DataVencSegIncendio_pven, DBNull.Value)
                                     Else
                                         .Add(PropostaVenda.Parameters.DataVencSegIncendio_pven, IIf(objDadosPropostaVenda.DataVencSegIncendio_pven < dtDataProp, dtDataProp, objDadosPropostaVenda.DataVencSegIncendio_pven))
@@ -146,7 +146,7 @@ Partial Public Class GerPropostaVenda
 
                                     ' The values computed from the installments are used only when
                                     ' the proposal has no contract dates stored.
-                                    If objDadosPropostaVenda.IsColumnNull(PropostaVenda.Columns.DataIniContrato_pven.ToString()) Then
+                                    If objDadosPropostaVenda.IsColumnNull(PropostaVenda.ColumnNames.DataIniContrato_pven.ToString()) Then
                                         .Add(PropostaVenda.Parameters.DataIniContrato_pven, dtIniContrato)
                                     Else
                                         ' An existing start date is clamped to the new sale date.
@@ -156,7 +156,7 @@ Partial Public Class GerPropostaVenda
                                         .Add(PropostaVenda.Parameters.DataIniContrato_pven, IIf(objDadosPropostaVenda.DataIniContrato_pven < dtDataProp, dtDataProp, objDadosPropostaVenda.DataIniContrato_pven))
                                     End If
 
-                                    If objDadosPropostaVenda.IsColumnNull(PropostaVenda.Columns.DataFimContrato_pven.ToString()) Then
+                                    If objDadosPropostaVenda.IsColumnNull(PropostaVenda.ColumnNames.DataFimContrato_pven.ToString()) Then
                                         .Add(PropostaVenda.Parameters.DataFimContrato_pven, dtFimContrato)
                                     Else
                                         .Add(PropostaVenda.Parameters.DataFimContrato_pven, DateAdd(DateInterval.Month, numMesesDifDataProp, objDadosPropostaVenda.DataFimContrato_pven))
@@ -194,25 +194,25 @@ Partial Public Class GerPropostaVenda
                                         Else
                                             .Add(PropostaVenda.Parameters.DataBaseResiduo_pven, objDadosPropostaVenda.DataBaseResiduo_pven)
                                         End If
-                                        sql.Append(PropostaVenda.Columns.DataProposta_pven.ToString() & " = " & PropostaVenda.Parameters.DataProposta_pven.Name & ", ")
-                                        sql.Append(PropostaVenda.Columns.DataBaseResiduo_pven.ToString() & " = " & PropostaVenda.Parameters.DataBaseResiduo_pven.Name & ", ")
+                                        sql.Append(PropostaVenda.ColumnNames.DataProposta_pven.ToString() & " = " & PropostaVenda.Parameters.DataProposta_pven.Name & ", ")
+                                        sql.Append(PropostaVenda.ColumnNames.DataBaseResiduo_pven.ToString() & " = " & PropostaVenda.Parameters.DataBaseResiduo_pven.Name & ", ")
                                     Else
                                         .Add(PropostaVenda.Parameters.DataBaseResiduo_pven, objDadosPropostaVenda.DataBaseResiduo_pven)
-                                        sql.Append(PropostaVenda.Columns.DataBaseResiduo_pven.ToString() & " = " & PropostaVenda.Parameters.DataBaseResiduo_pven.Name & ", ")
-                                        sql.Append(PropostaVenda.Columns.DataProposta_pven.ToString() & " = " & PropostaVenda.Parameters.DataProposta_pven.Name & ", ")
+                                        sql.Append(PropostaVenda.ColumnNames.DataBaseResiduo_pven.ToString() & " = " & PropostaVenda.Parameters.DataBaseResiduo_pven.Name & ", ")
+                                        sql.Append(PropostaVenda.ColumnNames.DataProposta_pven.ToString() & " = " & PropostaVenda.Parameters.DataProposta_pven.Name & ", ")
                                     End If
 
-                                    sql.Append(PropostaVenda.Columns.DataFianca_pven.ToString() & " = " & PropostaVenda.Parameters.DataFianca_pven.Name & ", ")
-                                    sql.Append(PropostaVenda.Columns.DataVencSegIncendio_pven.ToString() & " = " & PropostaVenda.Parameters.DataVencSegIncendio_pven.Name & ", ")
-                                    sql.Append(PropostaVenda.Columns.DataIniContrato_pven.ToString() & " = " & PropostaVenda.Parameters.DataIniContrato_pven.Name & ", ")
-                                    sql.Append(PropostaVenda.Columns.DataFimContrato_pven.ToString() & " = " & PropostaVenda.Parameters.DataFimContrato_pven.Name & " ")
+                                    sql.Append(PropostaVenda.ColumnNames.DataFianca_pven.ToString() & " = " & PropostaVenda.Parameters.DataFianca_pven.Name & ", ")
+                                    sql.Append(PropostaVenda.ColumnNames.DataVencSegIncendio_pven.ToString() & " = " & PropostaVenda.Parameters.DataVencSegIncendio_pven.Name & ", ")
+                                    sql.Append(PropostaVenda.ColumnNames.DataIniContrato_pven.ToString() & " = " & PropostaVenda.Parameters.DataIniContrato_pven.Name & ", ")
+                                    sql.Append(PropostaVenda.ColumnNames.DataFimContrato_pven.ToString() & " = " & PropostaVenda.Parameters.DataFimContrato_pven.Name & " ")
 
                                     .Add(PropostaVenda.Parameters.NumProp_pven, intNumProp)
 
                                 End With
 
                                 sql.Append(" WHERE ")
-                                sql.Append(PropostaVenda.Columns.NumProp_pven.ToString() & " = " & PropostaVenda.Parameters.NumProp_pven.Name & " ")
+                                sql.Append(PropostaVenda.ColumnNames.NumProp_pven.ToString() & " = " & PropostaVenda.Parameters.NumProp_pven.Name & " ")
 
                                 tbPropostaVenda.ExecuteSql(sql.ToString(), dictCfgCmp, UAUADODB.CommandTypeEnum.adCmdText, 0)
 
@@ -237,7 +237,7 @@ Partial Public Class GerPropostaVenda
                                             dtDataParcela = IIf(tbPropostaModeloParc.DataParc_pmp < dtDataProp, dtDataProp, tbPropostaModeloParc.DataParc_pmp)
                                             .Add(PropostaModeloParc.Parameters.DataParc_pmp, IIf(dtDataParcela < dtDataProp, dtDataProp, dtDataParcela))
                                             sql.Append("UPDATE " & tbPropostaModeloParcBD.QuerySource & " SET ")
-                                            sql.Append(PropostaModeloParc.Columns.DataParc_pmp.ToString() & " = " & PropostaModeloParc.Parameters.DataParc_pmp.Name & ", ")
+                                            sql.Append(PropostaModeloParc.ColumnNames.DataParc_pmp.ToString() & " = " & PropostaModeloParc.Parameters.DataParc_pmp.Name & ", ")
 
                                             'Atualização da data de reajuste
                                             If Boolean.Parse(DatasAtualizadas("InicioReajuste")) Then
@@ -260,10 +260,10 @@ Partial Public Class GerPropostaVenda
                                                     .Add(PropostaModeloParc.Parameters.DataReaj_pmp, tbPropostaModeloParc.DataReaj_pmp)
                                                 End If
 
-                                                sql.Append(PropostaModeloParc.Columns.DataReaj_pmp.ToString() & " = " & PropostaModeloParc.Parameters.DataReaj_pmp.Name & ", ")
+                                                sql.Append(PropostaModeloParc.ColumnNames.DataReaj_pmp.ToString() & " = " & PropostaModeloParc.Parameters.DataReaj_pmp.Name & ", ")
                                             Else
                                                 .Add(PropostaModeloParc.Parameters.DataReaj_pmp, tbPropostaModeloParc.DataReaj_pmp)
-                                                sql.Append(PropostaModeloParc.Columns.DataReaj_pmp.ToString() & " = " & PropostaModeloParc.Parameters.DataReaj_pmp.Name & ", ")
+                                                sql.Append(PropostaModeloParc.ColumnNames.DataReaj_pmp.ToString() & " = " & PropostaModeloParc.Parameters.DataReaj_pmp.Name & ", ")
                                             End If
                                             'Fim alteração nas datas de reajuste
 
@@ -289,10 +289,10 @@ Partial Public Class GerPropostaVenda
 
                                                 End If
 
-                                                sql.Append(PropostaModeloParc.Columns.DataJuros_pmp.ToString() & " = " & PropostaModeloParc.Parameters.DataJuros_pmp.Name & ", ")
+                                                sql.Append(PropostaModeloParc.ColumnNames.DataJuros_pmp.ToString() & " = " & PropostaModeloParc.Parameters.DataJuros_pmp.Name & ", ")
                                             Else
                                                 .Add(PropostaModeloParc.Parameters.DataJuros_pmp, tbPropostaModeloParc.DataJuros_pmp)
-                                                sql.Append(PropostaModeloParc.Columns.DataJuros_pmp.ToString() & " = " & PropostaModeloParc.Parameters.DataJuros_pmp.Name & ", ")
+                                                sql.Append(PropostaModeloParc.ColumnNames.DataJuros_pmp.ToString() & " = " & PropostaModeloParc.Parameters.DataJuros_pmp.Name & ", ")
                                             End If
 
                                             ' VB "And" does not short-circuit, so Boolean.Parse of
@@ -300,7 +300,7 @@ Partial Public Class GerPropostaVenda
                                             ' null. The key must exist and hold a value
                                             ' Boolean.Parse accepts for every row, or the whole
                                             ' update rolls back.
-                                            If Not tbPropostaModeloParc.IsColumnNull(Repositorio.PropostaModeloParc.Columns.DataSegJuros_pmp.ToString()) And Boolean.Parse(DatasAtualizadas("Inicio2oJuros")) Then
+                                            If Not tbPropostaModeloParc.IsColumnNull(Repositorio.PropostaModeloParc.ColumnNames.DataSegJuros_pmp.ToString()) And Boolean.Parse(DatasAtualizadas("Inicio2oJuros")) Then
                                                 If DateDiff(DateInterval.Month, tbPropostaModeloParc.DataSegJuros_pmp, dtDataProp) > 0 Then
 
                                                     dtDataParcelaJuros2 = New Date()
@@ -318,17 +318,17 @@ Partial Public Class GerPropostaVenda
                                                 End If
                                                 ' This is the last SET column, so it has no trailing
                                                 ' comma before the WHERE.
-                                                sql.Append(PropostaModeloParc.Columns.DataSegJuros_pmp.ToString() & " = " & PropostaModeloParc.Parameters.DataSegJuros_pmp.Name & " ")
+                                                sql.Append(PropostaModeloParc.ColumnNames.DataSegJuros_pmp.ToString() & " = " & PropostaModeloParc.Parameters.DataSegJuros_pmp.Name & " ")
                                             Else
 
                                                 ' A null second interest date is written back as
                                                 ' null.
-                                                If tbPropostaModeloParc.IsColumnNull(Repositorio.PropostaModeloParc.Columns.DataSegJuros_pmp.ToString()) Then
+                                                If tbPropostaModeloParc.IsColumnNull(Repositorio.PropostaModeloParc.ColumnNames.DataSegJuros_pmp.ToString()) Then
                                                     .Add(PropostaModeloParc.Parameters.DataSegJuros_pmp, DBNull.Value)
                                                 Else
                                                     .Add(PropostaModeloParc.Parameters.DataSegJuros_pmp, tbPropostaModeloParc.DataSegJuros_pmp)
                                                 End If
-                                                sql.Append(PropostaModeloParc.Columns.DataSegJuros_pmp.ToString() & " = " & PropostaModeloParc.Parameters.DataSegJuros_pmp.Name & " ")
+                                                sql.Append(PropostaModeloParc.ColumnNames.DataSegJuros_pmp.ToString() & " = " & PropostaModeloParc.Parameters.DataSegJuros_pmp.Name & " ")
                                             End If
 
 
@@ -343,11 +343,11 @@ Partial Public Class GerPropostaVenda
 
                                         With sql
                                             .Append(" WHERE ")
-                                            .Append(PropostaModeloParc.Columns.NumProp_pmp.ToString() & " = " & PropostaModeloParc.Parameters.NumProp_pmp.Name & " ")
+                                            .Append(PropostaModeloParc.ColumnNames.NumProp_pmp.ToString() & " = " & PropostaModeloParc.Parameters.NumProp_pmp.Name & " ")
                                             .Append(" AND ")
-                                            .Append(PropostaModeloParc.Columns.NumParc_pmp.ToString() & " = " & PropostaModeloParc.Parameters.NumParc_pmp.Name & " ")
+                                            .Append(PropostaModeloParc.ColumnNames.NumParc_pmp.ToString() & " = " & PropostaModeloParc.Parameters.NumParc_pmp.Name & " ")
                                             .Append(" AND ")
-                                            .Append(PropostaModeloParc.Columns.NumParam_pmp.ToString() & " = " & PropostaModeloParc.Parameters.NumParam_pmp.Name & " ")
+                                            .Append(PropostaModeloParc.ColumnNames.NumParam_pmp.ToString() & " = " & PropostaModeloParc.Parameters.NumParam_pmp.Name & " ")
                                         End With
 
                                         tbPropostaModeloParcBD.ExecuteSql(sql.ToString(), dictCfgCmp, UAUADODB.CommandTypeEnum.adCmdText, 0)
@@ -377,7 +377,7 @@ Partial Public Class GerPropostaVenda
                                             dtDataParcela = IIf(objPropostaLogParc.DataParc_plp < dtDataProp, dtDataProp, objPropostaLogParc.DataParc_plp)
                                             .Add(PropostaLogParc.Parameters.DataParc_plp, dtDataParcela)
                                             sql.Append("UPDATE " & tbPropostaLogParc.QuerySource & " SET ")
-                                            sql.Append(PropostaLogParc.Columns.DataParc_plp.ToString() & " = " & PropostaLogParc.Parameters.DataParc_plp.Name & ", ")
+                                            sql.Append(PropostaLogParc.ColumnNames.DataParc_plp.ToString() & " = " & PropostaLogParc.Parameters.DataParc_plp.Name & ", ")
 
                                             'Atualização da data de reajuste
                                             If Boolean.Parse(DatasAtualizadas("InicioReajuste")) Then
@@ -394,10 +394,10 @@ Partial Public Class GerPropostaVenda
                                                 Else
                                                     .Add(PropostaLogParc.Parameters.DataReaj_plp, objPropostaLogParc.DataReaj_plp)
                                                 End If
-                                                sql.Append(PropostaLogParc.Columns.DataReaj_plp.ToString() & " = " & PropostaLogParc.Parameters.DataReaj_plp.Name & ", ")
+                                                sql.Append(PropostaLogParc.ColumnNames.DataReaj_plp.ToString() & " = " & PropostaLogParc.Parameters.DataReaj_plp.Name & ", ")
                                             Else
                                                 .Add(PropostaLogParc.Parameters.DataReaj_plp, objPropostaLogParc.DataReaj_plp)
-                                                sql.Append(PropostaLogParc.Columns.DataReaj_plp.ToString() & " = " & PropostaLogParc.Parameters.DataReaj_plp.Name & ", ")
+                                                sql.Append(PropostaLogParc.ColumnNames.DataReaj_plp.ToString() & " = " & PropostaLogParc.Parameters.DataReaj_plp.Name & ", ")
                                             End If
                                             'Fim alteração nas datas de reajuste
 
@@ -416,16 +416,16 @@ Partial Public Class GerPropostaVenda
                                                 Else
                                                     .Add(PropostaLogParc.Parameters.DataJuros_plp, objPropostaLogParc.DataJuros_plp)
                                                 End If
-                                                sql.Append(PropostaLogParc.Columns.DataJuros_plp.ToString() & " = " & PropostaLogParc.Parameters.DataJuros_plp.Name & ", ")
+                                                sql.Append(PropostaLogParc.ColumnNames.DataJuros_plp.ToString() & " = " & PropostaLogParc.Parameters.DataJuros_plp.Name & ", ")
                                             Else
                                                 .Add(PropostaLogParc.Parameters.DataJuros_plp, objPropostaLogParc.DataJuros_plp)
-                                                sql.Append(PropostaLogParc.Columns.DataJuros_plp.ToString() & " = " & PropostaLogParc.Parameters.DataJuros_plp.Name & ", ")
+                                                sql.Append(PropostaLogParc.ColumnNames.DataJuros_plp.ToString() & " = " & PropostaLogParc.Parameters.DataJuros_plp.Name & ", ")
                                             End If
 
                                             ' As with the model rows, "And" evaluates both sides,
                                             ' so "Inicio2oJuros" is parsed even when
                                             ' DataSegJuros_plp is null.
-                                            If Not objPropostaLogParc.IsColumnNull(Repositorio.PropostaLogParc.Columns.DataSegJuros_plp.ToString()) And Boolean.Parse(DatasAtualizadas("Inicio2oJuros")) Then
+                                            If Not objPropostaLogParc.IsColumnNull(Repositorio.PropostaLogParc.ColumnNames.DataSegJuros_plp.ToString()) And Boolean.Parse(DatasAtualizadas("Inicio2oJuros")) Then
 
                                                 If DateDiff(DateInterval.Month, objPropostaLogParc.DataSegJuros_plp, dtDataProp) > 0 Then
                                                     dtIdx = New Date()
@@ -441,15 +441,15 @@ Partial Public Class GerPropostaVenda
                                                 Else
                                                     .Add(PropostaLogParc.Parameters.DataSegJuros_plp, objPropostaLogParc.DataSegJuros_plp)
                                                 End If
-                                                sql.Append(PropostaLogParc.Columns.DataSegJuros_plp.ToString() & " = " & PropostaLogParc.Parameters.DataSegJuros_plp.Name & " ")
+                                                sql.Append(PropostaLogParc.ColumnNames.DataSegJuros_plp.ToString() & " = " & PropostaLogParc.Parameters.DataSegJuros_plp.Name & " ")
                                             Else
 
-                                                If objPropostaLogParc.IsColumnNull(Repositorio.PropostaLogParc.Columns.DataSegJuros_plp.ToString()) Then
+                                                If objPropostaLogParc.IsColumnNull(Repositorio.PropostaLogParc.ColumnNames.DataSegJuros_plp.ToString()) Then
                                                     .Add(PropostaLogParc.Parameters.DataSegJuros_plp, DBNull.Value)
                                                 Else
                                                     .Add(PropostaLogParc.Parameters.DataSegJuros_plp, objPropostaLogParc.DataSegJuros_plp)
                                                 End If
-                                                sql.Append(PropostaLogParc.Columns.DataSegJuros_plp.ToString() & " = " & PropostaLogParc.Parameters.DataSegJuros_plp.Name & " ")
+                                                sql.Append(PropostaLogParc.ColumnNames.DataSegJuros_plp.ToString() & " = " & PropostaLogParc.Parameters.DataSegJuros_plp.Name & " ")
 
                                             End If
 
@@ -461,11 +461,11 @@ Partial Public Class GerPropostaVenda
 
                                         With sql
                                             .Append(" WHERE ")
-                                            .Append(PropostaLogParc.Columns.NumProp_plp.ToString() & " = " & PropostaLogParc.Parameters.NumProp_plp.Name & " ")
+                                            .Append(PropostaLogParc.ColumnNames.NumProp_plp.ToString() & " = " & PropostaLogParc.Parameters.NumProp_plp.Name & " ")
                                             .Append(" AND ")
-                                            .Append(PropostaLogParc.Columns.NumParc_plp.ToString() & " = " & PropostaLogParc.Parameters.NumParc_plp.Name & " ")
+                                            .Append(PropostaLogParc.ColumnNames.NumParc_plp.ToString() & " = " & PropostaLogParc.Parameters.NumParc_plp.Name & " ")
                                             .Append(" AND ")
-                                            .Append(PropostaLogParc.Columns.NumParam_plp.ToString() & " = " & PropostaLogParc.Parameters.NumParam_plp.Name & " ")
+                                            .Append(PropostaLogParc.ColumnNames.NumParam_plp.ToString() & " = " & PropostaLogParc.Parameters.NumParam_plp.Name & " ")
                                         End With
 
                                         tbPropostaLogParc.ExecuteSql(sql.ToString(), dictCfgCmp, UAUADODB.CommandTypeEnum.adCmdText, 0)
@@ -600,7 +600,7 @@ Partial Public Class GerPropostaVenda
 
                                         ' As above, "Inicio2oJuros" is parsed for every
                                         ' installment, whether or not DataSegJuros_ppar is null.
-                                        If Not objPropostaParcela.IsColumnNull(Repositorio.PropostaParcela.Columns.DataSegJuros_ppar.ToString()) And Boolean.Parse(DatasAtualizadas("Inicio2oJuros")) Then
+                                        If Not objPropostaParcela.IsColumnNull(Repositorio.PropostaParcela.ColumnNames.DataSegJuros_ppar.ToString()) And Boolean.Parse(DatasAtualizadas("Inicio2oJuros")) Then
                                             If DateDiff(DateInterval.Month, objPropostaParcela.DataSegJuros_ppar, dtDataProp) > 0 Then
                                                 dtDataParcelaJuros2 = New Date()
                                                 If Byte.Parse(DatasAtualizadas("TipoDt2aTxJuros")) = 0 Then
@@ -622,7 +622,7 @@ Partial Public Class GerPropostaVenda
                                         ' months and is then set to the first of that month.
                                         ' Example: 15 Mar shifted by 2 becomes 1 May. When the
                                         ' column is null, dtDataFmt keeps its initial value.
-                                        If Not objPropostaParcela.IsColumnNull(Repositorio.PropostaParcela.Columns.DataIniPeriodoAluguel_ppar.ToString()) Then
+                                        If Not objPropostaParcela.IsColumnNull(Repositorio.PropostaParcela.ColumnNames.DataIniPeriodoAluguel_ppar.ToString()) Then
                                             Dim dtDataFmt1 As Date = DateAdd(DateInterval.Month, numMesesDifDataProp, objPropostaParcela.DataIniPeriodoAluguel_ppar)
                                             dtDataFmt = New DateTime(dtDataFmt1.Year, dtDataFmt1.Month, 1)
                                         End If
@@ -676,17 +676,17 @@ Partial Public Class GerPropostaVenda
                                                 .Add(PropostaPlanoIndexador.Parameters.NumProp_ppi, intNumProp)
                                                 .Add(PropostaPlanoIndexador.Parameters.CodIdx_ppi, objPropostaPlanoIdx.CodIdx_ppi)
                                                 sql.Append("UPDATE " & tbPropostaPlanoIdx.QuerySource & " SET ")
-                                                sql.Append(PropostaPlanoIndexador.Columns.Data_ppi.ToString() & " = " & PropostaPlanoIndexador.Parameters.Data_ppi.Name & " ")
+                                                sql.Append(PropostaPlanoIndexador.ColumnNames.Data_ppi.ToString() & " = " & PropostaPlanoIndexador.Parameters.Data_ppi.Name & " ")
                                                 sql.Append(" WHERE ")
-                                                sql.Append(PropostaPlanoIndexador.Columns.NumProp_ppi.ToString() & " = " & PropostaPlanoIndexador.Parameters.NumProp_ppi.Name & " ")
+                                                sql.Append(PropostaPlanoIndexador.ColumnNames.NumProp_ppi.ToString() & " = " & PropostaPlanoIndexador.Parameters.NumProp_ppi.Name & " ")
                                                 sql.Append(" AND ")
-                                                sql.Append(PropostaPlanoIndexador.Columns.CodIdx_ppi.ToString() & " = " & PropostaPlanoIndexador.Parameters.CodIdx_ppi.Name & " ")
+                                                sql.Append(PropostaPlanoIndexador.ColumnNames.CodIdx_ppi.ToString() & " = " & PropostaPlanoIndexador.Parameters.CodIdx_ppi.Name & " ")
                                                 sql.Append(" AND ")
                                                 ' The old date goes into the text as a literal
                                                 ' because the Data_ppi parameter already holds the
                                                 ' new value. One parameter name cannot carry both
                                                 ' the old and the new date.
-                                                sql.Append(PropostaPlanoIndexador.Columns.Data_ppi.ToString() & " = " & MetodosGerais.FormatarDataBD(dtVencParc, False) & " ")
+                                                sql.Append(PropostaPlanoIndexador.ColumnNames.Data_ppi.ToString() & " = " & MetodosGerais.FormatarDataBD(dtVencParc, False) & " ")
                                             End With
 
                                             tbPropostaPlanoIdx.ExecuteSql(sql.ToString(), dictCfgCmp, UAUADODB.CommandTypeEnum.adCmdText, 0)
@@ -725,11 +725,11 @@ Partial Public Class GerPropostaVenda
                                                 .Add(PropostaCustasRetencaoParcela.Parameters.NumPropPcr_pcrp, intNumProp)
                                                 .Add(PropostaCustasRetencaoParcela.Parameters.NumParc_pcrp, objCustasRetencaoParc.NumParc_pcrp)
                                                 sql.Append("UPDATE " & tbPropostaPlanoIdx.QuerySource & " SET ")
-                                                sql.Append(Repositorio.PropostaCustasRetencaoParcela.Columns.DataVenc_pcrp.ToString() & " = " & Repositorio.PropostaCustasRetencaoParcela.Parameters.DataVenc_pcrp.Name & " ")
+                                                sql.Append(Repositorio.PropostaCustasRetencaoParcela.ColumnNames.DataVenc_pcrp.ToString() & " = " & Repositorio.PropostaCustasRetencaoParcela.Parameters.DataVenc_pcrp.Name & " ")
                                                 sql.Append(" WHERE ")
-                                                sql.Append(Repositorio.PropostaCustasRetencaoParcela.Columns.NumPropPcr_pcrp.ToString() & " = " & Repositorio.PropostaCustasRetencaoParcela.Parameters.NumPropPcr_pcrp.Name & " ")
+                                                sql.Append(Repositorio.PropostaCustasRetencaoParcela.ColumnNames.NumPropPcr_pcrp.ToString() & " = " & Repositorio.PropostaCustasRetencaoParcela.Parameters.NumPropPcr_pcrp.Name & " ")
                                                 sql.Append(" AND ")
-                                                sql.Append(Repositorio.PropostaCustasRetencaoParcela.Columns.NumParc_pcrp.ToString() & " = " & Repositorio.PropostaCustasRetencaoParcela.Parameters.NumParc_pcrp.Name & " ")
+                                                sql.Append(Repositorio.PropostaCustasRetencaoParcela.ColumnNames.NumParc_pcrp.ToString() & " = " & Repositorio.PropostaCustasRetencaoParcela.Parameters.NumParc_pcrp.Name & " ")
                                             End With
 
                                             tbPropostaPlanoIdx.ExecuteSql(sql.ToString(), dictCfgCmp, UAUADODB.CommandTypeEnum.adCmdText, 0)

@@ -183,8 +183,8 @@ Partial Public Class GerRequisicaoCompra
                             ' A nonzero RowCount means the freight requisition was found. If it is
                             ' missing, no error is raised.
                             If dtbPedFrete.RowCount Then
-                                If dtbPedFrete.Estagio_ReqComp = TipoEstagioRequisicao.Cancelada OrElse
-                                    dtbPedFrete.Estagio_ReqComp = TipoEstagioRequisicao.Reprovada Then
+                                If dtbPedFrete.Estagio_ReqComp = EnumEstagioRequisicaoCompra.Cancelada OrElse
+                                    dtbPedFrete.Estagio_ReqComp = EnumEstagioRequisicaoCompra.Reprovada Then
 
                                     resultado.Sucesso = False
                                     resultado.AddMensagem(String.Format("Não será possível gerar o processo de pagamento, pois a requisição contém itens com tipo de frete 1 - FOB," &

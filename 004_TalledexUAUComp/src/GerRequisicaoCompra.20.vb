@@ -204,7 +204,7 @@ Partial Public Class GerRequisicaoCompra
             For Each Comp As GerItensCotacao.InfoItensCotServ_temp In infoReq.ListaItemReqServ
                 ' The freight type is cleared only for direct-billing origin. Other origins keep
                 ' the value sent in.
-                If (reqInfo.Origem_ReqComp = EnumOrigemReq.FaturamentoDireto) Then
+                If (reqInfo.Origem_ReqComp = EnumOrigemReq.AssistenteFatDireto) Then
                     Comp.ItensCotServTemp.SetColumnNull("TipoFrete_ServTemp")
                 End If
 

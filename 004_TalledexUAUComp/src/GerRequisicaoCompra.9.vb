@@ -114,17 +114,17 @@ Partial Public Class GerRequisicaoCompra
         Try
             With list
                 With list
-                    .Query.AddResultColumn(ItensCotServ_temp._ColumnNames.Serv_ServTemp)
-                    .Query.AddResultColumn(ItensCotServ_temp._ColumnNames.Unid_ServTemp)
-                    .Query.AddResultColumn(ItensCotServ_temp._ColumnNames.Empresa_ServTemp)
-                    .Query.AddResultColumn(ItensCotServ_temp._ColumnNames.Obra_ServTemp)
-                    .Query.AddResultColumn(ItensCotServ_temp._ColumnNames.Cap_ServTemp)
-                    .Query.AddResultColumn("MAX(CategMovFin_ServTemp)", ItensCotServ_temp._ColumnNames.CategMovFin_ServTemp)
-                    .Query.AddResultColumn(ItensCotServ_temp._ColumnNames.Contrato_ServTemp)
-                    .Query.AddResultColumn(ItensCotServ_temp._ColumnNames.Descr_comp)
-                    .Query.AddResultExpression("SUM(QtdeCot_ServTemp)", ItensCotServ_temp._ColumnNames.QtdeCot_ServTemp)
+                    .Query.AddResultColumn(ItensCotServ_temp.ColumnNames.Serv_ServTemp)
+                    .Query.AddResultColumn(ItensCotServ_temp.ColumnNames.Unid_ServTemp)
+                    .Query.AddResultColumn(ItensCotServ_temp.ColumnNames.Empresa_ServTemp)
+                    .Query.AddResultColumn(ItensCotServ_temp.ColumnNames.Obra_ServTemp)
+                    .Query.AddResultColumn(ItensCotServ_temp.ColumnNames.Cap_ServTemp)
+                    .Query.AddResultColumn("MAX(CategMovFin_ServTemp)", ItensCotServ_temp.ColumnNames.CategMovFin_ServTemp)
+                    .Query.AddResultColumn(ItensCotServ_temp.ColumnNames.Contrato_ServTemp)
+                    .Query.AddResultColumn(Composicoes.ColumnNames.Descr_comp)
+                    .Query.AddResultExpression("SUM(QtdeCot_ServTemp)", ItensCotServ_temp.ColumnNames.QtdeCot_ServTemp)
                     .Query.AddResultExpression("SUM(CAST((QtdeCot_ServTemp * PrecoOrc_ServTemp) AS NUMERIC(18, 2)))", "TotalOrigem")
-                    .Query.AddResultExpression("CAST(SUM(QtdeCot_ServTemp * PrecoOrc_ServTemp) / SUM(QtdeCot_ServTemp) AS NUMERIC(18," & casasDecPreco & "))", ItensCotServ_temp._ColumnNames.PrecoOrc_ServTemp)
+                    .Query.AddResultExpression("CAST(SUM(QtdeCot_ServTemp * PrecoOrc_ServTemp) / SUM(QtdeCot_ServTemp) AS NUMERIC(18," & casasDecPreco & "))", ItensCotServ_temp.ColumnNames.PrecoOrc_ServTemp)
                     .Query.AddResultExpression("CAST(CAST((SUM(QtdeCot_ServTemp * PrecoOrc_ServTemp) / SUM(QtdeCot_ServTemp)) AS NUMERIC(18," & casasDecPreco & ")) *  SUM(QtdeCot_ServTemp) AS NUMERIC(18,2))", "Total")
 
                     .Joins.Add("Composicoes", JoinParameter.enumJoinType.Inner)
@@ -153,7 +153,7 @@ Partial Public Class GerRequisicaoCompra
                     .Query.AddGroupBy(ItensCotServ_temp.ColumnNames.Obra_ServTemp)
                     .Query.AddGroupBy(ItensCotServ_temp.ColumnNames.Cap_ServTemp)
                     .Query.AddGroupBy(ItensCotServ_temp.ColumnNames.Contrato_ServTemp)
-                    .Query.AddGroupBy(ItensCotServ_temp.ColumnNames.Descr_comp)
+                    .Query.AddGroupBy(Composicoes.ColumnNames.Descr_comp)
                     .Query.Load("AND")
                 End With
             End With
@@ -172,26 +172,26 @@ Partial Public Class GerRequisicaoCompra
             With list
                 With list
 
-                    .Query.AddResultColumn(ItemPedSI._ColumnNames.InsVinc_pedsi)
-                    .Query.AddResultColumn(ItemPedSI._ColumnNames.Item_pedsi)
-                    .Query.AddResultColumn(ItemPedSI._ColumnNames.Qtde_pedsi)
-                    .Query.AddResultColumn(ItemPedSI._ColumnNames.PlMes_pedsi)
-                    .Query.AddResultColumn(ItemPedSI._ColumnNames.Contrato_pedsi)
-                    .Query.AddResultColumn(ItemPedSI._ColumnNames.Produto_pedsi)
-                    .Query.AddResultColumn(ItemPedSI._ColumnNames.Insumo_pedsi)
-                    .Query.AddResultColumn(ItemPedSI._ColumnNames.Servico_pedsi)
-                    .Query.AddResultColumn(ItemPedSI._ColumnNames.Empresa_pedsi)
-                    .Query.AddResultColumn(ItemPedSI._ColumnNames.Obra_pedsi)
-                    .Query.AddResultColumn(ItemPedSI._ColumnNames.ItemContrato_PedSi)
-                    .Query.AddResultColumn(ItemPedSI._ColumnNames.NumPedido_pedsi)
+                    .Query.AddResultColumn(ItemPedSI.ColumnNames.InsVinc_pedsi)
+                    .Query.AddResultColumn(ItemPedSI.ColumnNames.Item_pedsi)
+                    .Query.AddResultColumn(ItemPedSI.ColumnNames.Qtde_pedsi)
+                    .Query.AddResultColumn(ItemPedSI.ColumnNames.PlMes_pedsi)
+                    .Query.AddResultColumn(ItemPedSI.ColumnNames.Contrato_pedsi)
+                    .Query.AddResultColumn(ItemPedSI.ColumnNames.Produto_pedsi)
+                    .Query.AddResultColumn(ItemPedSI.ColumnNames.Insumo_pedsi)
+                    .Query.AddResultColumn(ItemPedSI.ColumnNames.Servico_pedsi)
+                    .Query.AddResultColumn(ItemPedSI.ColumnNames.Empresa_pedsi)
+                    .Query.AddResultColumn(ItemPedSI.ColumnNames.Obra_pedsi)
+                    .Query.AddResultColumn(ItemPedSI.ColumnNames.ItemContrato_PedSi)
+                    .Query.AddResultColumn(ItemPedSI.ColumnNames.NumPedido_pedsi)
 
                     .Query.AddResultExpression("Insumos.Descr_ins")
                     .Query.AddResultExpression("Insumos.Unid_ins")
                     .Query.AddResultExpression("Insumos.CatIns_ins")
                     .Query.AddResultExpression("Insumos.G1G2_ins")
 
-                    .Query.AddResultColumn(ItemPedSI._ColumnNames.Descr_comp)
-                    .Query.AddResultColumn(ItemPedSI._ColumnNames.Cap_ins)
+                    .Query.AddResultColumn(Composicoes.ColumnNames.Descr_comp)
+                    .Query.AddResultColumn(InsumosGeral.ColumnNames.Cap_ins)
 
                     .Joins.Add("Insumos", JoinParameter.enumJoinType.Inner)
                     .Joins("Insumos").Empresa_pedsi.JoinColumn = "Empresa_ins"
@@ -300,7 +300,7 @@ Partial Public Class GerRequisicaoCompra
             list.loadDefaultView(sqlString.ToString())
 
             If list.RowCount = 1 Then
-                Return list.GetColumn(ItemPedSI._ColumnNames.G1G2_ins) = 2
+                Return list.GetColumn(Insumos.ColumnNames.G1G2_ins) = 2
             Else
                 Return False
             End If

@@ -240,7 +240,7 @@ Public Class GerRequisicaoEstoque
             repSaidaRequisicaoEstoqueMob.Query.Load("AND")
 
             If repSaidaRequisicaoEstoqueMob.RowCount > 0 Then
-                For Each itemReq As Repositorio.SaidaRequisicaoEstoqueMobInfo In repSaidaRequisicaoEstoqueMob.ToList
+                For Each itemReq As Repositorio.SaidaRequisicaoEstoqueMobInfo In repSaidaRequisicaoEstoqueMob.ToList(Of Repositorio.SaidaRequisicaoEstoqueMobInfo)
                     repSaidaRequisicaoEstoqueMob.Delete(itemReq)
                 Next
             End If
@@ -249,7 +249,7 @@ Public Class GerRequisicaoEstoque
             repAprovacaoRequisicaoEstoqueMob.Query.Load("AND")
 
             If repAprovacaoRequisicaoEstoqueMob.RowCount > 0 Then
-                For Each itemReq As Repositorio.AprovacaoRequisicaoEstoqueMobInfo In repAprovacaoRequisicaoEstoqueMob.ToList
+                For Each itemReq As Repositorio.AprovacaoRequisicaoEstoqueMobInfo In repAprovacaoRequisicaoEstoqueMob.ToList(Of Repositorio.AprovacaoRequisicaoEstoqueMobInfo)
                     repAprovacaoRequisicaoEstoqueMob.Delete(itemReq)
                 Next
             End If
@@ -258,7 +258,7 @@ Public Class GerRequisicaoEstoque
             repVinculoEstoqueSIMob.Query.Load("AND")
 
             If repVinculoEstoqueSIMob.RowCount > 0 Then
-                For Each itemReq As Repositorio.VinculoEstoqueSIMobInfo In repVinculoEstoqueSIMob.ToList
+                For Each itemReq As Repositorio.VinculoEstoqueSIMobInfo In repVinculoEstoqueSIMob.ToList(Of Repositorio.VinculoEstoqueSIMobInfo)
                     repVinculoEstoqueSIMob.Delete(itemReq)
                 Next
             End If
@@ -267,7 +267,7 @@ Public Class GerRequisicaoEstoque
             repItensRequisicaoEstoqueMob.Query.Load("AND")
 
             If repItensRequisicaoEstoqueMob.RowCount > 0 Then
-                For Each itemReq As Repositorio.ItensRequisicaoEstoqueMobInfo In repItensRequisicaoEstoqueMob.ToList
+                For Each itemReq As Repositorio.ItensRequisicaoEstoqueMobInfo In repItensRequisicaoEstoqueMob.ToList(Of Repositorio.ItensRequisicaoEstoqueMobInfo)
                     repItensRequisicaoEstoqueMob.Delete(itemReq)
                 Next
             End If

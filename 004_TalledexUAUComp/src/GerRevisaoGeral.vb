@@ -329,12 +329,12 @@ Public Class GerRevisaoGeral
                 .Joins.Add(Repositorio.ItensRevisaoGeral.Relations.SubGrupoPatrimonio, JoinParameter.enumJoinType.InnerJoin)
                 .Joins(Repositorio.ItensRevisaoGeral.Relations.SubGrupoPatrimonio).CodSubGrPat_ItemRevGer.JoinColumn = Repositorio.SubGrupoPatrimonio.ColumnNames.Codigo_SubGrPat
                 .Joins.Add(Repositorio.ItensRevisaoGeral.Relations.Unidade, JoinParameter.enumJoinType.InnerJoin)
-                .Joins(Repositorio.ItensRevisaoGeral.Relations.Unidade).CodUn_ItemRevGer.JoinColumn = Repositorio.Unidades.ColumnNames.Cod_Un
+                .Joins(Repositorio.ItensRevisaoGeral.Relations.Unidade).CodUn_ItemRevGer.JoinColumn = Repositorio.Unidade.ColumnNames.Cod_Un
                 ' The result holds every item column plus the three joined descriptions.
                 .Query.AddResultExpression("ItensRevisaoGeral.*")
                 .Query.AddResultColumn(Repositorio.InsumosGeral.ColumnNames.Descr_ins)
                 .Query.AddResultColumn(Repositorio.SubGrupoPatrimonio.ColumnNames.Descricao_SubGrPat)
-                .Query.AddResultColumn(Repositorio.Unidades.ColumnNames.Descricao_Un)
+                .Query.AddResultColumn(Repositorio.Unidade.ColumnNames.Descricao_Un)
                 .Where.CodRevGer_ItemRevGer.Operator = WhereParameter.Operand.Equal
                 .Where.CodRevGer_ItemRevGer.Value = CodigoRevisao
 

@@ -351,7 +351,7 @@ Public Class GerSolicitacaoCaixaObra
             Dim lista As New List(Of CaixaObraInfo)
 
             Using caixaObra As New CaixaObra
-                lista = caixaObra.ToList("SELECT * FROM CaixaObra WHERE SolReembolso_Cx = " & numeroSolicitacao)
+                lista = caixaObra.ToList(Of CaixaObraInfo)("SELECT * FROM CaixaObra WHERE SolReembolso_Cx = " & numeroSolicitacao)
             End Using
 
             Return lista
@@ -370,7 +370,7 @@ Public Class GerSolicitacaoCaixaObra
 
             Using caixaObra As New CaixaObra
                 Dim cods = String.Join(",", codigos.ToArray())
-                lista = caixaObra.ToList(String.Format("SELECT * FROM CaixaObra WHERE Num_Cx IN ({0})", cods))
+                lista = caixaObra.ToList(Of CaixaObraInfo)(String.Format("SELECT * FROM CaixaObra WHERE Num_Cx IN ({0})", cods))
             End Using
 
             Return lista

@@ -15,13 +15,13 @@ Public Class GerSubGrupoPat
 
             ' The cast reaches IsColumnNull on the DAL base type.
             With CType(InfoSubGrupoPat, DAL.Info)
-                If CType(InfoSubGrupoPat, DAL.Info).IsColumnNull(EColunas.SubGrupoPatrimonio.Codigo_SubGrPat) Then
+                If CType(InfoSubGrupoPat, DAL.Info).IsColumnNull(SubGrupoPatrimonio.ColumnNames.Codigo_SubGrPat) Then
                     oResultado.AddMensagem("O código do sub-grupo de patrimônio deve ser informado. Verifique!")
                 End If
-                If .IsColumnNull(EColunas.SubGrupoPatrimonio.Descricao_SubGrPat) Then
+                If .IsColumnNull(SubGrupoPatrimonio.ColumnNames.Descricao_SubGrPat) Then
                     oResultado.AddMensagem("A descrição do sub-grupo de patrimônio deve ser informada. Verifique!")
                 End If
-                If .IsColumnNull(EColunas.SubGrupoPatrimonio.CodGrPat_SubGrPat) Then
+                If .IsColumnNull(SubGrupoPatrimonio.ColumnNames.CodGrPat_SubGrPat) Then
                     oResultado.AddMensagem("A grupo de patrimônio deve ser informado. Verifique!")
                 End If
 
@@ -52,9 +52,9 @@ Public Class GerSubGrupoPat
             With ColSubGrupoPat
                 ' With an inner join, subgroups whose group code has no matching asset group are
                 ' left out. Each row also carries the group description.
-                .Joins.Add(TabelasRepositorio.GrupoPatrimonio, DAL.JoinParameter.enumJoinType.Inner)
-                .Joins(TabelasRepositorio.GrupoPatrimonio).CodGrPat_SubGrPat.JoinColumn = EColunas.GrupoPatrimonio.Codigo_GrPat
-                .Joins(TabelasRepositorio.GrupoPatrimonio).AddResultColumn(EColunas.GrupoPatrimonio.Descricao_GrPat)
+                .Joins.Add(SubGrupoPatrimonio.Relations.GrupoPatrimonio, DAL.JoinParameter.enumJoinType.Inner)
+                .Joins(SubGrupoPatrimonio.Relations.GrupoPatrimonio).CodGrPat_SubGrPat.JoinColumn = GrupoPatrimonio.ColumnNames.Codigo_GrPat
+                .Joins(SubGrupoPatrimonio.Relations.GrupoPatrimonio).AddResultColumn(GrupoPatrimonio.ColumnNames.Descricao_GrPat)
 
 
                 Select Case ConsultarPor

@@ -453,7 +453,7 @@ Imports Talledex.UAU.DAL
                 ' A left outer join, so a link row with no matching Legislacao still counts toward
                 ' RowCount.
                 .Joins.Add(.Legislacao, JoinParameter.enumJoinType.LeftOuter)
-                .Joins.Item(.Legislacao).CodLeg_LegTerr.JoinColumn = Legislacao.ColumnNames.Codigo_Leg
+                .Joins(.Legislacao).CodLeg_LegTerr.JoinColumn = Legislacao.ColumnNames.Codigo_Leg
                 .Where.CodTerr_LegTerr.Value = codigoTerreno
                 .Query.Load()
             End With
@@ -619,7 +619,7 @@ Imports Talledex.UAU.DAL
                 ' A category not tied to a workflow leaves wFlowVinculado as freshly created and
                 ' goes on to the null branch.
                 If NumCategoria <> 0 Then
-                    wFlowVinculado = gerWorkFlow.ObterNumWorkFlowVinculado(NumCategoria)
+                    wFlowVinculado = gerWorkFlow.ObterNumWorkFlowVinculado(NumCategoria, False)
                 End If
 
                 If wFlowVinculado.NumWorkFlowVinculado <> 0 Then
@@ -742,7 +742,7 @@ Imports Talledex.UAU.DAL
             'Retira o caminho físico
             Caminho = Replace(Caminho, ArqCaminho, String.Empty)
 
-            idArquivo = gerAnexo.GravarCaminhoArqVinculado(Identificador, Caminho, usuario)
+            idArquivo = gerAnexo.GravarCaminhoArqVinculado(Identificador, Caminho, usuario, 0)
 
             Return idArquivo
         Catch ex As Exception
@@ -1426,6 +1426,14 @@ Imports Talledex.UAU.DAL
         End Try
     End Function
 
+    ''' <summary>
+    ''' TipoProposta_Of: 0 - Financeiro (valor total), 1 - Permuta (percentual).
+    ''' </summary>
+    Public Enum enumTipoProposta As Byte
+        Financeiro = 0
+        Permuta = 1
+    End Enum
+
     Private Function ValidarDadosDaProposta(ByVal propostaInfo As OfertaTerrenoInfo) As ResultadoExecucao
         Dim resultado As New ResultadoExecucao
 
@@ -1497,7 +1505,7 @@ Imports Talledex.UAU.DAL
             With repOfertaTerreno
                 .Where.CodTerr_Of.Value = codigoDoTerreno
                 .Where.Aprovado_Of.Operator = WhereParameter.Operand.Equal
-                .Where.Aprovado_Of.Value = CInt(enumAprovado.Sim)
+                .Where.Aprovado_Of.Value = CInt(enumSimNao.Sim)
 
                 ' IsNothing on an Integer is never true, so the exclusion is always added. With
                 ' the default 0, every approved proposal counts, since proposal numbers start at
@@ -2024,7 +2032,7 @@ Imports Talledex.UAU.DAL
                 With repOfertaTerreno
                     .Where.CodTerr_Of.Value = propostaInfo.CodTerr_Of
                     .Where.Aprovado_Of.Operator = WhereParameter.Operand.Equal
-                    .Where.Aprovado_Of.Value = Integer.Parse(CStr(enumAprovado.Sim))
+                    .Where.Aprovado_Of.Value = Integer.Parse(CStr(enumSimNao.Sim))
                     .Query.AddOrderBy(OfertaTerreno.ColumnNames.Num_Of, WhereParameter.Dir.ASC)
                     .Query.Load()
                     If .RowCount > 0 Then

@@ -103,7 +103,7 @@ Public Class GerUsuarioUAUWeb
 
             ' Encrypted before either branch, so both insert and update store the encrypted
             ' password.
-            info.Senha_upweb = Utils.Criptografia.CriptografaPortalUAU(info.Senha_upweb)
+            info.Senha_upweb = UAU.Utils.Criptografia.CriptografaPortalUAU(info.Senha_upweb)
 
             If (usuarioPendente.RowCount <= 0) Then
                 InserirUsuarioPendenteUauWeb(info)

@@ -161,15 +161,15 @@ Partial Public Class GerVenda
                 .Joins(_ItensVenda._Nome).Num_Ven.JoinColumn = _ItensVenda.ColumnNames.NumVend_Itv
 
                 'Inner join que une as Vendas a PrdSrv para pegar a identificação do produto
-                .Joins.Add(_PrdSrv._Nome, JoinParameter.enumJoinType.Inner)
-                .Joins(_PrdSrv._Nome).AddJoinCondition(.Joins(_ItensVenda._Nome), _ItensVenda.Parameters.Produto_Itv, WhereParameter.Operand.Equal).JoinColumn = _PrdSrv.ColumnNames.NumProd_psc
+                .Joins.Add(_PrdSrv.TableName, JoinParameter.enumJoinType.Inner)
+                .Joins(_PrdSrv.TableName).AddJoinCondition(.Joins(_ItensVenda._Nome), _ItensVenda.Parameters.Produto_Itv, WhereParameter.Operand.Equal).JoinColumn = _PrdSrv.ColumnNames.NumProd_psc
 
-                .Joins.Add(_Empresas._Nome, JoinParameter.enumJoinType.Inner)
-                .Joins(_Empresas._Nome).Empresa_ven.JoinColumn = _Empresas.ColumnNames.Codigo_emp
+                .Joins.Add(_Empresas.Schema.Name, JoinParameter.enumJoinType.Inner)
+                .Joins(_Empresas.Schema.Name).Empresa_ven.JoinColumn = _Empresas.ColumnNames.Codigo_emp
 
-                .Joins.Add(_Obras._Nome, JoinParameter.enumJoinType.Inner)
-                .Joins(_Obras._Nome).Empresa_ven.JoinColumn = _Obras.ColumnNames.Empresa_obr
-                .Joins(_Obras._Nome).Obra_Ven.JoinColumn = _Obras.ColumnNames.Cod_obr
+                .Joins.Add(_Obras.TableName, JoinParameter.enumJoinType.Inner)
+                .Joins(_Obras.TableName).Empresa_ven.JoinColumn = _Obras.ColumnNames.Empresa_obr
+                .Joins(_Obras.TableName).Obra_Ven.JoinColumn = _Obras.ColumnNames.Cod_obr
 
                 ' The parentheses keep the date tests apart from the optional filters below, which
                 ' are appended with AND.

@@ -466,8 +466,8 @@ Partial Public Class GerVenda
     ''' </summary>
     Private Function TipoHistoricoPermiteManutencao(ByVal tipoHistoricoVenda As Short) As Boolean
         Try
-            Return (tipoHistoricoVenda <> VendaHist.TipoHistoricoVenda.CancelarVenda _
-            AndAlso tipoHistoricoVenda <> VendaHist.TipoHistoricoVenda.CessaoDireito)
+            Return (tipoHistoricoVenda <> Enumeradores.TipoHistoricoVenda.CancelarVenda _
+            AndAlso tipoHistoricoVenda <> Enumeradores.TipoHistoricoVenda.CessaoDireito)
 
         Catch ex As Exception
             Throw

@@ -27,7 +27,7 @@ Partial Public Class GerVenda
             Dim webhookServiceCore As IWebhookServicesClientCore
             Dim rsWebhook As New Recordset
             Dim webhookUAU As IWebhookUAU = FabricaServicos.CriarInstanciaObjeto(Of IWebhookUAU)()
-            Dim eventoWebhook As DTOWebhookEvento = webhookUAU.ConsultarWebhookPorNomeEvento(Of DTOWebhookEvento)("estornoreceb_venda")
+            Dim eventoWebhook As List(Of DTOWebhookEvento) = webhookUAU.ConsultarWebhookPorNomeEvento(Of DTOWebhookEvento)("estornoreceb_venda")
             ' With no registration for "estornoreceb_venda", nothing is queried or sent.
             If eventoWebhook Is Nothing Then Exit Sub
 

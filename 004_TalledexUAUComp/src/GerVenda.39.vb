@@ -370,17 +370,17 @@ Partial Public Class GerVenda
 
                         ' The text is compared with the enum members through VB's implicit
                         ' conversion. The message gives their values as 0 and 1.
-                        If tipoPessoaStr <> DadosConsulta.TipoPessoa.PessoaFisica AndAlso
-                                tipoPessoaStr <> DadosConsulta.TipoPessoa.PessoaJuridica Then
+                        If tipoPessoaStr <> GerPessoas.EnumTipoPessoa.Fisica AndAlso
+                                tipoPessoaStr <> GerPessoas.EnumTipoPessoa.Juridica Then
 
                             erro.AppendLine($"CPF/CNPJ: {cpfCnpj}. Erro: Tipo de pessoa '{tipoPessoaStr}' não existe. Informe 0 para Pessoa Física ou 1 para Pessoa Jurídica.")
 
-                        ElseIf tipoPessoaStr = DadosConsulta.TipoPessoa.PessoaJuridica AndAlso
+                        ElseIf tipoPessoaStr = GerPessoas.EnumTipoPessoa.Juridica AndAlso
                             cpfCnpj.Trim.Length <> 14 Then
 
                             erro.AppendLine($"CPF/CNPJ: {cpfCnpj}. Erro: O campo 'CpfCnpj' para o tipo de pessoa '{tipoPessoaStr} - Pessoa Jurídica' deve ter 14 dígitos.")
 
-                        ElseIf tipoPessoaStr = DadosConsulta.TipoPessoa.PessoaFisica AndAlso
+                        ElseIf tipoPessoaStr = GerPessoas.EnumTipoPessoa.Fisica AndAlso
                             cpfCnpj.Trim.Length <> 11 Then
 
                             erro.AppendLine($"CPF/CNPJ: {cpfCnpj}. Erro: O campo 'CpfCnpj' para o tipo de pessoa '{tipoPessoaStr} - Pessoa Física' deve ter 11 dígitos.")

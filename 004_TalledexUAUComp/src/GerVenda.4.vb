@@ -267,7 +267,7 @@ Partial Public Class GerVenda
 
 				.Joins("BoletoConfirmado").SeuNum_Rea.JoinColumn = Boleto.ColumnNames.SeuNum_Bol
 				.Joins("BoletoConfirmado").Banco_Rea.JoinColumn = Boleto.ColumnNames.Banco_Bol
-				.Joins("BoletoConfirmado").NumBol_Rea.JoinColumn = Boleto.ColumnNames.Num_Bol
+				.Joins("BoletoConfirmado").NumBol_Rea.JoinColumn = BoletoConfirmado.ColumnNames.Num_Bol
 				.Query.AddResultColumn(Boleto.ColumnNames.ClienteVen_Bol, "PessoaVenda")
 				With .Where
 					.Empresa_Rea.Operator = WhereParameter.Operand.Equal

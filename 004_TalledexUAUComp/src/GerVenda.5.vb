@@ -274,34 +274,34 @@ Partial Public Class GerVenda
                                      "CAST(Vendas." & Repositorio.Vendas.ColumnNames.Num_Ven & " AS VARCHAR) + ' - ' + " &
                                      "COALESCE(" & Repositorio.UnidadePer.ColumnNames.Identificador_unid & ", '')", "Empreendimento_ven")
 
-                .Joins.Add("Pessoas", DAL.JoinParameter.enumJoinType.INNER)
-                .Joins("Pessoas").Cliente_Ven.JoinColumn = Repositorio.Pessoas.ColumnNames.Cod_pes
+                objPipe.Joins.Add("Pessoas", DAL.JoinParameter.enumJoinType.INNER)
+                objPipe.Joins("Pessoas").Cliente_Ven.JoinColumn = Repositorio.Pessoas.ColumnNames.Cod_pes
 
-                .Joins.Add("Obras", DAL.JoinParameter.enumJoinType.INNER)
-                .Joins("Obras").Empresa_ven.JoinColumn = Repositorio.Obras.ColumnNames.Empresa_obr
-                .Joins("Obras").Obra_Ven.JoinColumn = Repositorio.Obras.ColumnNames.Cod_obr
+                objPipe.Joins.Add("Obras", DAL.JoinParameter.enumJoinType.INNER)
+                objPipe.Joins("Obras").Empresa_ven.JoinColumn = Repositorio.Obras.ColumnNames.Empresa_obr
+                objPipe.Joins("Obras").Obra_Ven.JoinColumn = Repositorio.Obras.ColumnNames.Cod_obr
 
-                .Joins.Add("ItensVenda", DAL.JoinParameter.enumJoinType.INNER)
-                .Joins("ItensVenda").Empresa_ven.JoinColumn = Repositorio.ItensVenda.ColumnNames.Empresa_itv
-                .Joins("ItensVenda").Obra_Ven.JoinColumn = Repositorio.ItensVenda.ColumnNames.Obra_Itv
-                .Joins("ItensVenda").Num_Ven.JoinColumn = Repositorio.ItensVenda.ColumnNames.NumVend_Itv
+                objPipe.Joins.Add("ItensVenda", DAL.JoinParameter.enumJoinType.INNER)
+                objPipe.Joins("ItensVenda").Empresa_ven.JoinColumn = Repositorio.ItensVenda.ColumnNames.Empresa_itv
+                objPipe.Joins("ItensVenda").Obra_Ven.JoinColumn = Repositorio.ItensVenda.ColumnNames.Obra_Itv
+                objPipe.Joins("ItensVenda").Num_Ven.JoinColumn = Repositorio.ItensVenda.ColumnNames.NumVend_Itv
 
-                .Joins.Add("UnidadePer", DAL.JoinParameter.enumJoinType.LEFT)
+                objPipe.Joins.Add("UnidadePer", DAL.JoinParameter.enumJoinType.LEFT)
                 ' Each UnidadePer condition is tied to the ItensVenda join, so the unit is matched
                 ' through the sale's item rather than through Vendas.
-                .Joins("UnidadePer").AddJoinCondition(.Joins("ItensVenda"),
+                objPipe.Joins("UnidadePer").AddJoinCondition(objPipe.Joins("ItensVenda"),
                                             Repositorio._ItensVenda.Parameters.Empresa_itv,
                                             DAL.WhereParameter.Operand.Equal).JoinColumn = Repositorio._UnidadePer.ColumnNames.Empresa_unid
 
-                .Joins("UnidadePer").AddJoinCondition(.Joins("ItensVenda"),
+                objPipe.Joins("UnidadePer").AddJoinCondition(objPipe.Joins("ItensVenda"),
                                             Repositorio._ItensVenda.Parameters.Obra_Itv,
                                             DAL.WhereParameter.Operand.Equal).JoinColumn = Repositorio._UnidadePer.ColumnNames.Obra_unid
 
-                .Joins("UnidadePer").AddJoinCondition(.Joins("ItensVenda"),
+                objPipe.Joins("UnidadePer").AddJoinCondition(objPipe.Joins("ItensVenda"),
                                             Repositorio._ItensVenda.Parameters.CodPerson_Itv,
                                             DAL.WhereParameter.Operand.Equal).JoinColumn = Repositorio._UnidadePer.ColumnNames.NumPer_unid
 
-                .Joins("UnidadePer").AddJoinCondition(.Joins("ItensVenda"),
+                objPipe.Joins("UnidadePer").AddJoinCondition(objPipe.Joins("ItensVenda"),
                                             Repositorio._ItensVenda.Parameters.Produto_Itv,
                                             DAL.WhereParameter.Operand.Equal).JoinColumn = Repositorio._UnidadePer.ColumnNames.Prod_unid
 

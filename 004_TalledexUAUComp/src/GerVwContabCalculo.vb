@@ -31,7 +31,7 @@ Public Class GerVwContabCalculo
         Get
             ' The ContabilizaINSSFerias flag is passed along, so the list returned can differ
             ' between the FOLHA setting and any other value.
-            Return _GerProvDesc.GetEventosFixos(EnumProventoDesconto.DiferencaINSSFerias, _Ev937ContabilizadoPelaNaFolha, ",")
+            Return _GerProvDesc.GetEventosFixos(EnProventoDesconto.ENUM_TIPOEVENTO.FeriasDif, _Ev937ContabilizadoPelaNaFolha, ",")
         End Get
     End Property
 

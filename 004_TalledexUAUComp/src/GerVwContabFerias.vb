@@ -68,7 +68,7 @@ Public Class GerVwContabFerias
     ''' </summary>
     Private ReadOnly Property _EventosFixosTipoNaoProcEveFerias() As String
         Get
-            Return Me._GerProvDesc.GetEventosFixos(EnumTipoEventoProventoDesconto.TipoEvento.Ferias, True, ",")
+            Return Me._GerProvDesc.GetEventosFixos(EnProventoDesconto.ENUM_TIPOEVENTO.Ferias, True, ",")
         End Get
     End Property
 

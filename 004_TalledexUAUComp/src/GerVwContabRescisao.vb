@@ -28,7 +28,7 @@ Public Class GerVwContabRescisao
         Get
             ' The 937 setting is passed along, so the list of codes can differ with where that
             ' event is booked.
-            Return _GerProvDesc.GetEventosFixos(ENUMS.TIPOS_FIXOS.DiferencaINSSFerias, _Ev937ContabilizadoPelaNaFolha, ",")
+            Return _GerProvDesc.GetEventosFixos(EnProventoDesconto.ENUM_TIPOEVENTO.FeriasDif, _Ev937ContabilizadoPelaNaFolha, ",")
         End Get
     End Property
 

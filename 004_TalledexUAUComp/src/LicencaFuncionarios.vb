@@ -25,7 +25,7 @@ Public Class LicencaFuncionarios
 
       Dim TabelaFolha As UAUADODB.Recordset = objBanco.ExecuteSql(StrSql.ToString)
 
-      Tabela = TabelaFolha.RetornaDataTable
+      Tabela = RetornaDataTable(TabelaFolha)
 
    End Sub
 

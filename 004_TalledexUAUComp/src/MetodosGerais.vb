@@ -826,6 +826,13 @@ Public Class MetodosGerais
 
 
     ''' <summary>
+    ''' Retorna a data em texto no formato de data curta.
+    ''' </summary>
+    Public Shared Function FDate(ByVal vntData) As String
+        Return CDate(vntData).ToShortDateString()
+    End Function
+
+    ''' <summary>
     ''' Retorna o valor double de forma segura
     ''' </summary>
     ''' <param name="vntValor">Qualquer valor</param>

@@ -30,7 +30,7 @@ Public Class ProventosDescontoFuncionarios
 
       Dim TabelaFolha As UAUADODB.Recordset = objBanco.ExecuteSql(StrSql.ToString)
 
-      Tabela = TabelaFolha.RetornaDataTable
+      Tabela = RetornaDataTable(TabelaFolha)
 
    End Sub
 

@@ -80,7 +80,7 @@ Public Class ProventosFuncionarios
 
       Dim TabelaFolha As UAUADODB.Recordset = objBanco.ExecuteSql(StrSql.ToString)
 
-      Tabela = TabelaFolha.RetornaDataTable
+      Tabela = RetornaDataTable(TabelaFolha)
 
    End Sub
 

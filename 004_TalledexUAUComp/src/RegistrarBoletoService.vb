@@ -86,7 +86,7 @@ Partial Public Class RegistrarBoletoService
                 Return True
             Case Else
                 'BATCH E SERVICO ONLINE
-                If tipoVencimento.DataUtil(DateTime.Now) Then 'Se for dia util
+                If tipoVencimento.DataUtil(DateTime.Now, 0, 0, "") Then 'Se for dia util
                     ' Hour <= 22 allows up to 22:59 Brasília time, for example 22:45 is accepted
                     ' and 23:00 is not.
                     If dataBrasilia.Hour >= 8 And dataBrasilia.Hour <= 22 Then 'true = diaUtil

@@ -34,6 +34,15 @@ Partial Public Class RepositorioPOO
 
     End Function
 
+    ''' <summary>
+    ''' Runs the SQL text and returns its rows as a DataTable.
+    ''' </summary>
+    Private Function ObterDataTable(ByVal sql As String) As DataTable
+        Dim entidadeSql As New SqlClientEntity()
+        entidadeSql.LoadFromSql(sql)
+        Return entidadeSql.GetDataTable()
+    End Function
+
 #End Region
 
 End Class

@@ -11,6 +11,17 @@ Public Class ResultadoExecucao
     Confirmacao
   End Enum
 
+  ''' <summary>Status_Proc of a measurement's installment link (ParcProcMedicao), as the process installment's StatusParc_proc it follows.</summary>
+  Public Enum StatusMedicao As Byte
+    Liquidado = 1
+  End Enum
+
+  ''' <summary>bytTipoTeste of ValidarStatusProcTipoFolha: 0 only the winner of the payroll type, 1 a winner and any loser of the type.</summary>
+  Public Enum StatusProcessoGerdProc As Byte
+    arquivoGerado = 0
+    agrupadoGerarArquivo = 1
+  End Enum
+
   Private tipoMensagemValue As TipoMensagemResultadoExecucao
   Public Property CampoValidado As String
 

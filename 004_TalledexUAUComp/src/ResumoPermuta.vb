@@ -273,7 +273,7 @@ Public Class ResumoPermuta
             Dim mGerCategoriasViab As New GerCategoriasViabilidade
             Dim repCatSet As New CategSet
             Select Case oSetViab.BasCalcPermuta_Set
-                Case enBasCalcPermuta.VelVenda 'Velocidade de venda
+                Case EnBaseCalcPermuta.VGV 'Velocidade de venda
                     valoresGeraisVelVenda = mCenarioViab.RetornarListaValoresVelVenda(oSetViab.Emp_Set, oSetViab.CodEmpree_Set, oSetViab.NumContEmpree_Set, oSetViab.Num_Set, 0)
                     If valoresGeraisVelVenda.Count > 0 Then
                         For Each oVelVendas As VelocidadeVendaInfo In valoresGeraisVelVenda
@@ -284,7 +284,7 @@ Public Class ResumoPermuta
                         Next
                     End If
                     Coluna += 1 'incrementando uma coluna do resumo
-                Case enBasCalcPermuta.Financeiro
+                Case EnBaseCalcPermuta.Receita
                     'Buscando a receita financeira
                     repCatSet = mGerCategoriasViab.ConsultarCategoriasPorSet(oSetViab.Num_Set, oSetViab.Emp_Set, oSetViab.CodEmpree_Set, oSetViab.NumContEmpree_Set, "", 1, EnTipoCagetoriasViab.Receita)
                     If repCatSet.RowCount > 0 Then
@@ -301,7 +301,7 @@ Public Class ResumoPermuta
                     If repCatSet.RowCount > 0 Then
                         listaDadosResumo.AddRange(RetornaListaValoresPorCategoria(repCatSet, Coluna, oSetViab.CategPermuta_Set))
                     End If
-                Case enBasCalcPermuta.Manual
+                Case EnBaseCalcPermuta.CategoriasPermuta
                     repCatSet = mCenarioViab.RetornaCatsReceitaUnidadesSet(oSetViab.Num_Set, oSetViab.Emp_Set, oSetViab.CodEmpree_Set, oSetViab.NumContEmpree_Set)
                     ' Moves to the first row because RetornaListaValoresPorCategoria starts
                     ' reading at the current row.

@@ -28,7 +28,7 @@ Public Class RubricasHoraExtraAdiconalNoturno
 
       Dim TabelaFolha As UAUADODB.Recordset = objBanco.ExecuteSql(StrSql.ToString)
 
-      Tabela = TabelaFolha.RetornaDataTable
+      Tabela = RetornaDataTable(TabelaFolha)
 
    End Sub
 

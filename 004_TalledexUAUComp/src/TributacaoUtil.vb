@@ -95,7 +95,7 @@ Public Class TributacaoUtil
                 For i As Integer = 0 To repConfigCategTributacao.RowCount - 1
 
                     Select Case repConfigCategTributacao.TipoImposto_cctrib
-                        Case EnTipoImposto.PIS, EnTipoImposto.COFINS, EnTipoImposto.ISS
+                        Case EnImposto.PIS, EnImposto.COFINS, EnImposto.ISS
                             somaImpostos += CalculaImposto(receita, repConfigCategTributacao.AliqImposto_cctrib)
                     End Select
 
@@ -124,7 +124,7 @@ Public Class TributacaoUtil
                 For i As Integer = 0 To repCategSetTributacao.RowCount - 1
 
                     Select Case repCategSetTributacao.TipoImposto_catImp
-                        Case EnTipoImposto.PIS, EnTipoImposto.COFINS, EnTipoImposto.ISS
+                        Case EnImposto.PIS, EnImposto.COFINS, EnImposto.ISS
                             somaImpostos += CalculaImposto(receita, repCategSetTributacao.AliqImposto_catImp)
                     End Select
 

@@ -22,7 +22,7 @@ Public Class ValidadorPropriedades(Of T)
         ' Passing True runs every validation attribute; otherwise only Required would be checked.
         Validator.TryValidateObject(objeto, campos, resultado, true)
 
-        resultado.ToList.ForEach(Sub(e) mensagemErro.AppendLine(e.ErrorMessage))
+        For Each e In resultado : mensagemErro.AppendLine(e.ErrorMessage) : Next
 
         ' True only when no rule failed. Each failure message is on its own line.
         Return Not resultado.Any()

@@ -29,6 +29,13 @@ Public Class CapacitacaoRH
     End Sub
 #End Region
 
+    ''' <summary>
+    ''' Values of Funcionario_CapRH, as constants so they read as numbers in SQL text: 1 an employee.
+    ''' </summary>
+    Public NotInheritable Class TipoTrabalhador
+        Public Const Funcionario As Integer = 1
+    End Class
+
 #Region "Estrutura"
     Public Sub loadDefaultView(ByVal sql As String)
         Try

@@ -10,6 +10,16 @@ Public Class Empresas
     Inherits _Empresas
     Implements IListable
 
+    ''' <summary>
+    ''' Names of the parameters the company and work selection receives (read by name).
+    ''' </summary>
+    Public Enum CamposTabela
+        blnEmpRH
+        strEmpSelecionada
+        strCodGrupo
+        strPrograma
+    End Enum
+
     Public ReadOnly Property QuantidadeRegistros() As Integer Implements IListable.QuantidadeRegistros
         Get
             Return Me.RowCount

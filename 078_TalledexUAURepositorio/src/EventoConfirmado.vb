@@ -563,6 +563,25 @@ Public Class EventoConfirmado
 #End Region
 End Class
 
+''' <summary>
+''' AcaoEvento_evtc of an eSocial event: 1 inclusion, 2 change, 3 exclusion (the values the
+''' event histories test).
+''' </summary>
+Public Enum EnumeradorAcaoEvento
+    IncluirEvento = 1
+    AlterarEvento = 2
+    ExcluirEvento = 3
+End Enum
+
+''' <summary>
+''' The same AcaoEvento_evtc values as constants.
+''' </summary>
+Public Class TipoAcaoConstantes
+    Public Const Acao_Inclusao As Integer = 1
+    Public Const Acao_Alteracao As Integer = 2
+    Public Const Acao_Exclusao As Integer = 3
+End Class
+
 <System.Runtime.InteropServices.ClassInterface(System.Runtime.InteropServices.ClassInterfaceType.AutoDual)>
 Public Class EventoConsulta
     Inherits _EventoConsulta

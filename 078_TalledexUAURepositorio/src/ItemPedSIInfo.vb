@@ -192,6 +192,12 @@ Public Class ItemPedSIInfo
     Public Property NumReq_pedsi() As Integer
 
     ''' <summary>
+    ''' The Cap of the service item the link was made for; held in memory only, ITEMPEDSI has no
+    ''' such column.
+    ''' </summary>
+    Public Property CapService_pedsi() As String
+
+    ''' <summary>
     ''' The column-name object is created on the first call and reused per instance.
     ''' </summary>
     Function ColumnNames() As ItemPedSIColumnNames

@@ -12,6 +12,13 @@ Public Class Obras
    Implements IListable
 
 
+   ''' <summary>
+   ''' Names of the parameters the company and work selection receives (read by name).
+   ''' </summary>
+   Public Enum CamposTabela
+     FiltroCodEmpresas
+   End Enum
+
    Public ReadOnly Property QuantidadeRegistros() As Integer Implements IListable.QuantidadeRegistros
      Get
        Return RowCount

@@ -595,6 +595,13 @@ Public Class EquipamentoProtecaoIndividual
 
 #Region " Tabelas Relacionadas "
 
+      ''' <summary>Joined table's name (its QuerySource), which Joins.Add and the Joins indexer take.</summary>
+      Public ReadOnly Property EstagioGeralTerreno() As String
+          Get
+              Return "EstagioGeralTerreno"
+          End Get
+      End Property
+
 
 #End Region
 #Region " Classes"

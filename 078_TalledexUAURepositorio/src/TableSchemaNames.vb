@@ -199,6 +199,10 @@ Partial Public MustInherit Class _PrdSrv
     Public Const TableName As String = "PrdSrv"
 End Class
 
+Partial Public MustInherit Class _ItensVenda
+    Public Const _Nome As String = "ItensVenda"
+End Class
+
 Partial Public MustInherit Class _ObraBlocoEtapa
     Public Const TableName As String = "ObraBlocoEtapa"
 End Class

@@ -72,6 +72,13 @@ Public MustInherit Class _CCorrenteLocalArquivo
         End Function
 
 
+		''' <summary>Tables joined to CCorrenteLocalArquivo, by the name a join takes.</summary>
+		<ComVisible(False)>
+		Public Class JoinColumn
+			Public Const CCorrente As String = "CCorrente"
+		End Class
+
+
 #Region "Columns Struct"
 		''' <summary>
 		''' ColumnNames is hidden from COM, so COM clients read the same names through

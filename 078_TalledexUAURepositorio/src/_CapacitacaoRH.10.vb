@@ -129,6 +129,13 @@ Partial Public MustInherit Class _CapacitacaoRH
         ''' including the suffix casing the column actually uses.
         ''' </summary>
         Public Const IndicaCalculoIRRF_CapRh As String = "IndicaCalculoIRRF_CapRh"
+        ''' <summary>
+        ''' Columns of the tables joined to CapacitacaoRH (Pessoas, Departamentos, SituacaoFunc).
+        ''' </summary>
+        Public Const Nome_pes As String = "Nome_pes"
+        Public Const Cod_pes As String = "Cod_pes"
+        Public Const Descr_cad As String = "Descr_cad"
+        Public Const Descricao_SitF As String = "Descricao_SitF"
 
     End Class
 

@@ -8,6 +8,15 @@ Partial Public MustInherit Class _CapacitacaoRH
 
 	Partial Public Class Parameters
 		''' <summary>
+		''' Names of the tables CapacitacaoRH is joined with, as the joins are added.
+		''' </summary>
+		Public Const Pessoas As String = "Pessoas"
+		Public Const Empresas As String = "Empresas"
+		Public Const Obras As String = "Obras"
+		Public Const ObrUsr As String = "ObrUsr"
+		Public Const Departamentos As String = "Departamentos"
+		Public Const SituacaoFunc As String = "SituacaoFunc"
+		''' <summary>
 		''' Each getter calls the factory on every access instead of holding a stored instance. The
 		''' name passed is "@" followed by the column name, spelled exactly like the column-name
 		''' property of the same name in CapacitacaoRHColumnNames. A rename on one side has to be

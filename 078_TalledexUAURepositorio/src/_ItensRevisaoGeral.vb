@@ -383,6 +383,14 @@ Public MustInherit Class _ItensRevisaoGeral
 
 #End Region
     
+    ''' <summary>The tables ItensRevisaoGeral is joined with, by the name each join is added under.</summary>
+    <ComVisibleAttribute(False)>
+    Public Class Relations
+        Public Const InsumosGeral As String = "InsumosGeral"
+        Public Const SubGrupoPatrimonio As String = "SubGrupoPatrimonio"
+        Public Const Unidade As String = "Unidade"
+    End Class
+
     ''' <summary>
     ''' Each constant must match the name passed to GetField and the parameter name without "@".
     ''' </summary>

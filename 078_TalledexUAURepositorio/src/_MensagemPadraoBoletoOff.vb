@@ -411,6 +411,14 @@ Public MustInherit Class _MensagemPadraoBoletoOff
         MyBase.Alter(objMensagemPadraoBoletoOffInfo)
     End Sub
 
+    ''' <summary>Deletes every standard message of the bank and company, of any type and number.</summary>
+    Public Overloads Sub Delete(ByVal BancoMbl_mpbo As Short, ByVal EmpresaMbl_mpbo As Short)
+        Dim parametros As New ListDictionary
+        parametros.Add(Parameters.BancoMbl_mpbo, BancoMbl_mpbo)
+        parametros.Add(Parameters.EmpresaMbl_mpbo, EmpresaMbl_mpbo)
+        Me.ExecuteSql("DELETE FROM [" + Me.QuerySource + "] WHERE BancoMbl_mpbo = @BancoMbl_mpbo AND EmpresaMbl_mpbo = @EmpresaMbl_mpbo", parametros)
+    End Sub
+
     Public Overloads Sub Delete(ByVal objMensagemPadraoBoletoOffInfo As MensagemPadraoBoletoOffInfo)
         MyBase.Delete(objMensagemPadraoBoletoOffInfo)
     End Sub

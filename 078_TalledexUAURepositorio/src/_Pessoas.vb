@@ -3433,6 +3433,17 @@ Public MustInherit Class _Pessoas
     End Class
 
     ''' <summary>
+    ''' Tables joined to Pessoas, by the name Joins.Add and Joins(alias) take: their QuerySource.
+    ''' </summary>
+    <System.Runtime.InteropServices.ComVisible(False)>
+    Public Class JoinClasses
+        Public Const UnidadeDepositario As String = "UnidadeDepositario"
+        Public Const UnidadeProprietario As String = "UnidadeProprietario"
+        Public Const PropostaItens As String = "PropostaItens"
+        Public Const ItensVenda As String = "ItensVenda"
+    End Class
+
+    ''' <summary>
     ''' Joins kept by alias.
     ''' </summary>
     <System.Runtime.InteropServices.ComVisible(False)>

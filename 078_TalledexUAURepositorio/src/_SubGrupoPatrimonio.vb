@@ -662,6 +662,11 @@ Public MustInherit Class _SubGrupoPatrimonio
 
     End Class
 
+    ''' <summary>The tables SubGrupoPatrimonio is joined with, by the name each join is added under.</summary>
+    <System.Runtime.InteropServices.ComVisible(False)> Public Class Relations
+        Public Const GrupoPatrimonio As String = "GrupoPatrimonio"
+    End Class
+
     ''' <summary>
     ''' These constants are the column names used by the field accessors, filters and joins.
     ''' Renaming one breaks every lookup that uses it.

@@ -8,6 +8,14 @@ Partial Public MustInherit Class _Vendas
 
 	#Region "Where Clause"
        #Region "JoinsProxy"
+       ''' <summary>
+       ''' Tables joined to Vendas, by the name Joins.Add and Joins(alias) take: their QuerySource.
+       ''' </summary>
+       <System.Runtime.InteropServices.ComVisible(False)> _
+       Public Class JoinClasses
+           Public Const Pessoas As String = "Pessoas"
+       End Class
+
 
        <System.Runtime.InteropServices.ComVisible(False)> _
        Public Class JoinsProxy

@@ -403,6 +403,11 @@ namespace UAUADODB
     {
     }
 
+    // The class that New Record creates (ADO's Record object); no caller reaches a member of it.
+    public class RecordClass
+    {
+    }
+
     /// <summary>A recordset whose cursor is the client's (adUseClient).</summary>
     public class rsClient : RecordsetClass
     {

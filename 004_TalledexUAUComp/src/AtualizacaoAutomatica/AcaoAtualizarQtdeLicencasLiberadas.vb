@@ -38,7 +38,7 @@ Namespace AtualizacaoAutomatica
                     licencaEmUso = gerSuporteNetSite.ConsultaLicencaEmUsoSuporteNet(codEmpresa, vetorLics(0))
 
                     ' WLUAU holds this encrypted text, not the plain count.
-                    licencaEmUsoCrip = Utils.Criptografia.CriptografaSenhaUAU(licencaEmUso)
+                    licencaEmUsoCrip = UAU.Utils.Criptografia.CriptografaSenhaUAU(licencaEmUso)
 
                     gerconfig.GravarConfigGerais("ConfGeral", "WLUAU", licencaEmUsoCrip, False)
                 End If

@@ -35,12 +35,12 @@ Namespace Boletos
                 Return _
                     lista.ListaVendasDoBoleto.Exists( _
                         Function(vendaDoBoleto As VendasDoBoleto) _
-                            vendaDoBoleto.CodEmp = empresa AndAlso _
-                            vendaDoBoleto.CodObra = obra AndAlso _
-                            vendaDoBoleto.NumVen = venda AndAlso _
-                            vendaDoBoleto.NumeroParcela = numero AndAlso _
-                            vendaDoBoleto.TipoParcela = tipo AndAlso _
-                            vendaDoBoleto.NumeroGeral_Bnd = numerogeral)
+                            vendaDoBoleto.empresa = empresa AndAlso _
+                            vendaDoBoleto.obra = obra AndAlso _
+                            vendaDoBoleto.venda = venda AndAlso _
+                            vendaDoBoleto.numParc = numero AndAlso _
+                            vendaDoBoleto.tipoParc = tipo AndAlso _
+                            vendaDoBoleto.numParcGer = numerogeral)
             Catch ex As Exception
                 Throw
             End Try

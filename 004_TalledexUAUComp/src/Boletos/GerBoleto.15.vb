@@ -164,6 +164,11 @@ Namespace Boletos
         End Function
 
 
+        ''' <summary>Bank numbers tested here.</summary>
+        Public Enum TipoBanco
+            BANCO_SANTANDER = 33
+        End Enum
+
         Private Sub BuscaDadosDoBoleto(banco As Short, seuNumero As String, ByRef tipoDeCobranca As Byte, ByRef carteira As String,
                                        ByRef agencia As String, ByRef conta As String, ByRef dataVencimento As DateTime,
                                        ByRef valor As Double,
@@ -248,6 +253,15 @@ Namespace Boletos
             Return "ALTER TABLE BoletoConfirmadoHistOcorr CHECK CONSTRAINT FK_BoletoConfirmadoHistOcorr_BoletoConfirmado"
         End Function
 
+
+        ''' <summary>Position of each field in an entry of AlterarSeuNumeroDeVariosBoletos.</summary>
+        Private Enum coluna
+            banco = 0
+            seuNumeroAtual = 1
+            seuNumeroNovo = 2
+            linhaDigitavelNova = 3
+            nossoNumeroNovo = 4
+        End Enum
 
         ''' <summary>
         ''' Input is entries separated by "@". Each entry has five fields separated by "-". Returns

@@ -50,7 +50,7 @@ Namespace Boletos
                                              rst.Fields("NumeroParcelaGeral").Value,
                                              rst.Fields("TipoParcela").Value,
                                              rst.Fields("Banco").Value,
-                                             rst.Fields("SeuNumero").Value, 0, 0, EnumeradoresBoleto.OcorrenciaExclusaoBoleto.BoletoExpirado, usuarioLogado))
+                                             rst.Fields("SeuNumero").Value, 0, 0, EnumeradoresBoleto.OcorrenciaExclusaoBoleto.BoletoExpirado, usuarioLogado, False))
                 ' Each row adds 2 to the counter, so a batch is sent every 250 rows (500 / 2). The
                 ' counter and the builder carry over across both queries and both passes, so a
                 ' batch can mix sale and proposal statements.
@@ -63,7 +63,7 @@ Namespace Boletos
                  rst.Fields("TipoParcela").Value,
                  rst.Fields("Banco").Value,
                  rst.Fields("SeuNumero").Value, 0, 0,
-                 EnumeradoresBoleto.OcorrenciaExclusaoBoleto.BoletoExpirado, usuarioLogado))
+                 EnumeradoresBoleto.OcorrenciaExclusaoBoleto.BoletoExpirado, usuarioLogado, False))
                 quantidadeRegistro = quantidadeRegistro + 2
               End If
               If quantidadeRegistro >= limiteBuscaRegistros Then
@@ -88,7 +88,7 @@ Namespace Boletos
                                              rst.Fields("NumeroParcelaGeral").Value,
                                              rst.Fields("TipoParcela").Value,
                                              rst.Fields("Banco").Value,
-                                             rst.Fields("SeuNumero").Value, 0, 0, EnumeradoresBoleto.OcorrenciaExclusaoBoleto.BoletoExpirado, usuarioLogado))
+                                             rst.Fields("SeuNumero").Value, 0, 0, EnumeradoresBoleto.OcorrenciaExclusaoBoleto.BoletoExpirado, usuarioLogado, False))
                 quantidadeRegistro = quantidadeRegistro + 2
               End If
               If i = 1 Then
@@ -98,7 +98,7 @@ Namespace Boletos
                  rst.Fields("TipoParcela").Value,
                  rst.Fields("Banco").Value,
                  rst.Fields("SeuNumero").Value, 0, 0,
-                 EnumeradoresBoleto.OcorrenciaExclusaoBoleto.BoletoExpirado, usuarioLogado))
+                 EnumeradoresBoleto.OcorrenciaExclusaoBoleto.BoletoExpirado, usuarioLogado, False))
                 quantidadeRegistro = quantidadeRegistro + 2
               End If
               If quantidadeRegistro >= limiteBuscaRegistros Then

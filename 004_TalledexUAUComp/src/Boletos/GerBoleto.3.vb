@@ -54,26 +54,26 @@ Partial Public Class GerBoleto
 
             ' Boleto is matched on SeuNum and bank. Every join in this block is inner, so a
             ' receipt missing its slip, company, work or bank row drops out.
-            objRecebAuto.Joins.Add(Repositorio.Boleto.ColumnNames.es.Collection, DAL.JoinParameter.enumJoinType.JoinInner)
-            objRecebAuto.Joins(Repositorio.Boleto.ColumnNames.es.Collection).SeuNum_Rea.JoinColumn = Repositorio.Boleto.ColumnNames.SeuNum_Bol
-            objRecebAuto.Joins(Repositorio.Boleto.ColumnNames.es.Collection).Banco_Rea.JoinColumn = Repositorio.Boleto.ColumnNames.Banco_Bol
+            objRecebAuto.Joins.Add("Boleto", DAL.JoinParameter.enumJoinType.JoinInner)
+            objRecebAuto.Joins("Boleto").SeuNum_Rea.JoinColumn = Repositorio.Boleto.ColumnNames.SeuNum_Bol
+            objRecebAuto.Joins("Boleto").Banco_Rea.JoinColumn = Repositorio.Boleto.ColumnNames.Banco_Bol
 
-            objRecebAuto.Joins.Add(Repositorio.Empresas.ColumnNames.es.Collection, DAL.JoinParameter.enumJoinType.JoinInner)
-            objRecebAuto.Joins(Repositorio.Empresas.ColumnNames.es.Collection).Empresa_rea.JoinColumn = Repositorio.Empresas.ColumnNames.Codigo_emp
+            objRecebAuto.Joins.Add("Empresas", DAL.JoinParameter.enumJoinType.JoinInner)
+            objRecebAuto.Joins("Empresas").Empresa_rea.JoinColumn = Repositorio.Empresas.ColumnNames.Codigo_emp
 
-            objRecebAuto.Joins.Add(Repositorio.Obras.ColumnNames.es.Collection, DAL.JoinParameter.enumJoinType.JoinInner)
-            objRecebAuto.Joins(Repositorio.Obras.ColumnNames.es.Collection).ObraPrc_Rea.JoinColumn = Repositorio.Obras.ColumnNames.Cod_obr
-            objRecebAuto.Joins(Repositorio.Obras.ColumnNames.es.Collection).Empresa_rea.JoinColumn = Repositorio.Obras.ColumnNames.Empresa_obr
+            objRecebAuto.Joins.Add("Obras", DAL.JoinParameter.enumJoinType.JoinInner)
+            objRecebAuto.Joins("Obras").ObraPrc_Rea.JoinColumn = Repositorio.Obras.ColumnNames.Cod_obr
+            objRecebAuto.Joins("Obras").Empresa_rea.JoinColumn = Repositorio.Obras.ColumnNames.Empresa_obr
 
-            objRecebAuto.Joins.Add(Repositorio.Bancos.ColumnNames.es.Collection, DAL.JoinParameter.enumJoinType.JoinInner)
-            objRecebAuto.Joins(Repositorio.Bancos.ColumnNames.es.Collection).Banco_Rea.JoinColumn = Repositorio.Bancos.ColumnNames.Numero_banco
+            objRecebAuto.Joins.Add("Bancos", DAL.JoinParameter.enumJoinType.JoinInner)
+            objRecebAuto.Joins("Bancos").Banco_Rea.JoinColumn = Repositorio.Bancos.ColumnNames.Numero_banco
 
             ' Inner join on company, work and sale number, so a sale with no VendaClientes row
             ' yields no slips.
-            objRecebAuto.Joins.Add(Repositorio.VendaClientes.ColumnNames.es.Collection, DAL.JoinParameter.enumJoinType.JoinInner)
-            objRecebAuto.Joins(Repositorio.VendaClientes.ColumnNames.es.Collection).Empresa_rea.JoinColumn = Repositorio.VendaClientes.ColumnNames.Empresa_cven
-            objRecebAuto.Joins(Repositorio.VendaClientes.ColumnNames.es.Collection).ObraPrc_Rea.JoinColumn = Repositorio.VendaClientes.ColumnNames.Obra_CVen
-            objRecebAuto.Joins(Repositorio.VendaClientes.ColumnNames.es.Collection).NumVendPrc_Rea.JoinColumn = Repositorio.VendaClientes.ColumnNames.Num_CVen
+            objRecebAuto.Joins.Add("VendaClientes", DAL.JoinParameter.enumJoinType.JoinInner)
+            objRecebAuto.Joins("VendaClientes").Empresa_rea.JoinColumn = Repositorio.VendaClientes.ColumnNames.Empresa_cven
+            objRecebAuto.Joins("VendaClientes").ObraPrc_Rea.JoinColumn = Repositorio.VendaClientes.ColumnNames.Obra_CVen
+            objRecebAuto.Joins("VendaClientes").NumVendPrc_Rea.JoinColumn = Repositorio.VendaClientes.ColumnNames.Num_CVen
 
             ' Derived table holding the highest Num_Bol per bank and SeuNum in BoletoConfirmado.
             ' It is left-joined so that slips never confirmed stay in the result with NULLs.
@@ -82,16 +82,16 @@ Partial Public Class GerBoleto
             strQuery.Append("FROM   BoletoConfirmado ")
             strQuery.Append("GROUP BY BoletoConfirmado.Banco_Bol, BoletoConfirmado.SeuNum_Bol ")
             objRecebAuto.Joins.Add(strQuery.ToString(), "UltimoBoleto", DAL.JoinParameter.enumJoinType.JoinLeft, True)
-            objRecebAuto.Joins("UltimoBoleto").AddJoinCondition(objRecebAuto.Joins.Item(Repositorio.Boleto.ColumnNames.es.Collection), Repositorio.Boleto.Parameters.Banco_Bol, DAL.WhereParameter.Operand.Equal).JoinColumn = "Banco_Bol"
-            objRecebAuto.Joins("UltimoBoleto").AddJoinCondition(objRecebAuto.Joins.Item(Repositorio.Boleto.ColumnNames.es.Collection), Repositorio.Boleto.Parameters.SeuNum_Bol, DAL.WhereParameter.Operand.Equal).JoinColumn = "SeuNum_Bol"
+            objRecebAuto.Joins("UltimoBoleto").AddJoinCondition(objRecebAuto.Joins.Item("Boleto"), Repositorio.Boleto.Parameters.Banco_Bol, DAL.WhereParameter.Operand.Equal).JoinColumn = "Banco_Bol"
+            objRecebAuto.Joins("UltimoBoleto").AddJoinCondition(objRecebAuto.Joins.Item("Boleto"), Repositorio.Boleto.Parameters.SeuNum_Bol, DAL.WhereParameter.Operand.Equal).JoinColumn = "SeuNum_Bol"
 
             ' Joining on bank, SeuNum and the maximum Num_Bol attaches only the latest
             ' confirmation of each slip. With confirmations numbered 1, 2 and 3 for one slip, only
             ' row 3 is joined, so only its StatusBanco_Bol is tested below.
-            objRecebAuto.Joins.Add(Repositorio.BoletoConfirmado.ColumnNames.es.Collection, DAL.JoinParameter.enumJoinType.JoinLeft)
-            objRecebAuto.Joins(Repositorio.BoletoConfirmado.ColumnNames.es.Collection).AddJoinCondition(objRecebAuto.Joins.Item("UltimoBoleto"), Repositorio.BoletoConfirmado.Parameters.Banco_Bol, DAL.WhereParameter.Operand.Equal).JoinColumn = "Banco_Bol"
-            objRecebAuto.Joins(Repositorio.BoletoConfirmado.ColumnNames.es.Collection).AddJoinCondition(objRecebAuto.Joins.Item("UltimoBoleto"), Repositorio.BoletoConfirmado.Parameters.SeuNum_Bol, DAL.WhereParameter.Operand.Equal).JoinColumn = "SeuNum_Bol"
-            objRecebAuto.Joins(Repositorio.BoletoConfirmado.ColumnNames.es.Collection).AddJoinCondition(objRecebAuto.Joins.Item("UltimoBoleto"), Repositorio.BoletoConfirmado.Parameters.Num_Bol, DAL.WhereParameter.Operand.Equal).JoinColumn = "Num_Bol"
+            objRecebAuto.Joins.Add("BoletoConfirmado", DAL.JoinParameter.enumJoinType.JoinLeft)
+            objRecebAuto.Joins("BoletoConfirmado").AddJoinCondition(objRecebAuto.Joins.Item("UltimoBoleto"), Repositorio.BoletoConfirmado.Parameters.Banco_Bol, DAL.WhereParameter.Operand.Equal).JoinColumn = "Banco_Bol"
+            objRecebAuto.Joins("BoletoConfirmado").AddJoinCondition(objRecebAuto.Joins.Item("UltimoBoleto"), Repositorio.BoletoConfirmado.Parameters.SeuNum_Bol, DAL.WhereParameter.Operand.Equal).JoinColumn = "SeuNum_Bol"
+            objRecebAuto.Joins("BoletoConfirmado").AddJoinCondition(objRecebAuto.Joins.Item("UltimoBoleto"), Repositorio.BoletoConfirmado.Parameters.Num_Bol, DAL.WhereParameter.Operand.Equal).JoinColumn = "Num_Bol"
 
             If mostrarApenasUltimoBoleto Then
                 Dim cond As New StringBuilder()
@@ -122,8 +122,8 @@ Partial Public Class GerBoleto
                 ' Inner join, so slips of the sale that fail the RowNumber condition drop out of
                 ' the result.
                 objRecebAuto.Joins.Add(cond.ToString(), "UltimoBolet", DAL.JoinParameter.enumJoinType.JoinInner, True)
-                objRecebAuto.Joins("UltimoBolet").AddJoinCondition(objRecebAuto.Joins.Item(Repositorio.Boleto.ColumnNames.es.Collection), Repositorio.BoletoConfirmado.Parameters.SeuNum_Bol, DAL.WhereParameter.Operand.Equal).JoinColumn = "SeuNum_Bol"
-                objRecebAuto.Joins("UltimoBolet").AddJoinCondition(objRecebAuto.Joins.Item(Repositorio.Boleto.ColumnNames.es.Collection), Repositorio.BoletoConfirmado.Parameters.Banco_Bol, DAL.WhereParameter.Operand.Equal).JoinColumn = "Banco_Bol"
+                objRecebAuto.Joins("UltimoBolet").AddJoinCondition(objRecebAuto.Joins.Item("Boleto"), Repositorio.BoletoConfirmado.Parameters.SeuNum_Bol, DAL.WhereParameter.Operand.Equal).JoinColumn = "SeuNum_Bol"
+                objRecebAuto.Joins("UltimoBolet").AddJoinCondition(objRecebAuto.Joins.Item("Boleto"), Repositorio.BoletoConfirmado.Parameters.Banco_Bol, DAL.WhereParameter.Operand.Equal).JoinColumn = "Banco_Bol"
                 objRecebAuto.Joins("UltimoBolet").AddJoinCondition(objRecebAuto.Joins.Item(""), DAL.UAUADODBUtil.CriaADODBAParameter("@1", SqlDbType.Int, 0), DAL.WhereParameter.Operand.Equal).JoinColumn = "RowNumber"
             End If
 
@@ -243,45 +243,45 @@ Partial Public Class GerBoleto
             objPropostaRecebAuto.Query.AddResultExpression(" CASE WHEN Boleto.DataEnvioPorEmail_bol Is NULL THEN '0-Não' ELSE '1-Sim' END AS BoletoEnviado")
             objPropostaRecebAuto.Query.AddResultColumn("Boleto].[DataReenvioPorEmail_bol")
 
-            objPropostaRecebAuto.Joins.Add(Repositorio.Boleto.ColumnNames.es.Collection, DAL.JoinParameter.enumJoinType.JoinInner)
-            objPropostaRecebAuto.Joins(Repositorio.Boleto.ColumnNames.es.Collection).SeuNum_rea.JoinColumn = Repositorio.Boleto.ColumnNames.SeuNum_Bol
-            objPropostaRecebAuto.Joins(Repositorio.Boleto.ColumnNames.es.Collection).Banco_rea.JoinColumn = Repositorio.Boleto.ColumnNames.Banco_Bol
+            objPropostaRecebAuto.Joins.Add("Boleto", DAL.JoinParameter.enumJoinType.JoinInner)
+            objPropostaRecebAuto.Joins("Boleto").SeuNum_rea.JoinColumn = Repositorio.Boleto.ColumnNames.SeuNum_Bol
+            objPropostaRecebAuto.Joins("Boleto").Banco_rea.JoinColumn = Repositorio.Boleto.ColumnNames.Banco_Bol
 
-            objPropostaRecebAuto.Joins.Add(Repositorio.PropostaVenda.ColumnNames.es.Collection, DAL.JoinParameter.enumJoinType.JoinInner)
-            objPropostaRecebAuto.Joins(Repositorio.PropostaVenda.ColumnNames.es.Collection).NumProp_rea.JoinColumn = Repositorio.PropostaVenda.ColumnNames.NumProp_pven
+            objPropostaRecebAuto.Joins.Add("PropostaVenda", DAL.JoinParameter.enumJoinType.JoinInner)
+            objPropostaRecebAuto.Joins("PropostaVenda").NumProp_rea.JoinColumn = Repositorio.PropostaVenda.ColumnNames.NumProp_pven
 
-            objPropostaRecebAuto.Joins.Add(Repositorio.Empresas.ColumnNames.es.Collection, DAL.JoinParameter.enumJoinType.JoinInner)
+            objPropostaRecebAuto.Joins.Add("Empresas", DAL.JoinParameter.enumJoinType.JoinInner)
             ' Company and work are reached through PropostaVenda, and the company and work filters
             ' below are also applied to PropostaVenda columns.
-            objPropostaRecebAuto.Joins(Repositorio.Empresas.ColumnNames.es.Collection).AddJoinCondition(objPropostaRecebAuto.Joins.Item(Repositorio.PropostaVenda.ColumnNames.es.Collection), Repositorio.PropostaVenda.Parameters.Empresa_pven, WhereParameter.Operand.Equal).JoinColumn = Repositorio.Empresas.ColumnNames.Codigo_emp
+            objPropostaRecebAuto.Joins("Empresas").AddJoinCondition(objPropostaRecebAuto.Joins.Item("PropostaVenda"), Repositorio.PropostaVenda.Parameters.Empresa_pven, WhereParameter.Operand.Equal).JoinColumn = Repositorio.Empresas.ColumnNames.Codigo_emp
 
-            objPropostaRecebAuto.Joins.Add(Repositorio.Obras.ColumnNames.es.Collection, DAL.JoinParameter.enumJoinType.JoinInner)
-            objPropostaRecebAuto.Joins(Repositorio.Obras.ColumnNames.es.Collection).AddJoinCondition(objPropostaRecebAuto.Joins.Item(Repositorio.PropostaVenda.ColumnNames.es.Collection), Repositorio.PropostaVenda.Parameters.Obra_pven, WhereParameter.Operand.Equal).JoinColumn = Repositorio.Obras.ColumnNames.Cod_obr
-            objPropostaRecebAuto.Joins(Repositorio.Obras.ColumnNames.es.Collection).AddJoinCondition(objPropostaRecebAuto.Joins.Item(Repositorio.PropostaVenda.ColumnNames.es.Collection), Repositorio.PropostaVenda.Parameters.Empresa_pven, WhereParameter.Operand.Equal).JoinColumn = Repositorio.Obras.ColumnNames.Empresa_obr
+            objPropostaRecebAuto.Joins.Add("Obras", DAL.JoinParameter.enumJoinType.JoinInner)
+            objPropostaRecebAuto.Joins("Obras").AddJoinCondition(objPropostaRecebAuto.Joins.Item("PropostaVenda"), Repositorio.PropostaVenda.Parameters.Obra_pven, WhereParameter.Operand.Equal).JoinColumn = Repositorio.Obras.ColumnNames.Cod_obr
+            objPropostaRecebAuto.Joins("Obras").AddJoinCondition(objPropostaRecebAuto.Joins.Item("PropostaVenda"), Repositorio.PropostaVenda.Parameters.Empresa_pven, WhereParameter.Operand.Equal).JoinColumn = Repositorio.Obras.ColumnNames.Empresa_obr
 
-            objPropostaRecebAuto.Joins.Add(Repositorio.Bancos.ColumnNames.es.Collection, DAL.JoinParameter.enumJoinType.JoinInner)
-            objPropostaRecebAuto.Joins(Repositorio.Bancos.ColumnNames.es.Collection).Banco_rea.JoinColumn = Repositorio.Bancos.ColumnNames.Numero_banco
+            objPropostaRecebAuto.Joins.Add("Bancos", DAL.JoinParameter.enumJoinType.JoinInner)
+            objPropostaRecebAuto.Joins("Bancos").Banco_rea.JoinColumn = Repositorio.Bancos.ColumnNames.Numero_banco
 
             ' PropostaClientes and Prospect are inner joins. A proposal with no client or prospect
             ' row lists no slips, and several clients repeat rows that the GROUP BY collapses.
-            objPropostaRecebAuto.Joins.Add(Repositorio.PropostaClientes.ColumnNames.es.Collection, DAL.JoinParameter.enumJoinType.JoinInner)
-            objPropostaRecebAuto.Joins(Repositorio.PropostaClientes.ColumnNames.es.Collection).AddJoinCondition(objPropostaRecebAuto.Joins.Item(Repositorio.PropostaVenda.ColumnNames.es.Collection), Repositorio.PropostaVenda.Parameters.NumProp_pven, WhereParameter.Operand.Equal).JoinColumn = Repositorio.PropostaClientes.ColumnNames.NumProp_pcli
+            objPropostaRecebAuto.Joins.Add("PropostaClientes", DAL.JoinParameter.enumJoinType.JoinInner)
+            objPropostaRecebAuto.Joins("PropostaClientes").AddJoinCondition(objPropostaRecebAuto.Joins.Item("PropostaVenda"), Repositorio.PropostaVenda.Parameters.NumProp_pven, WhereParameter.Operand.Equal).JoinColumn = Repositorio.PropostaClientes.ColumnNames.NumProp_pcli
 
-            objPropostaRecebAuto.Joins.Add(Repositorio.Prospect.ColumnNames.es.Collection, DAL.JoinParameter.enumJoinType.JoinInner)
-            objPropostaRecebAuto.Joins(Repositorio.Prospect.ColumnNames.es.Collection).AddJoinCondition(objPropostaRecebAuto.Joins.Item(Repositorio.PropostaClientes.ColumnNames.es.Collection), Repositorio.PropostaClientes.Parameters.NumPptCliente_pcli, WhereParameter.Operand.Equal).JoinColumn = "Num_ppt"
+            objPropostaRecebAuto.Joins.Add("Prospect", DAL.JoinParameter.enumJoinType.JoinInner)
+            objPropostaRecebAuto.Joins("Prospect").AddJoinCondition(objPropostaRecebAuto.Joins.Item("PropostaClientes"), Repositorio.PropostaClientes.Parameters.NumPptCliente_pcli, WhereParameter.Operand.Equal).JoinColumn = "Num_ppt"
 
             Dim strQueryProposta As New StringBuilder
             strQueryProposta.Append("SELECT BoletoConfirmado.Banco_Bol, BoletoConfirmado.SeuNum_Bol, MAX(BoletoConfirmado.Num_Bol) AS Num_Bol ")
             strQueryProposta.Append("FROM   BoletoConfirmado ")
             strQueryProposta.Append("GROUP BY BoletoConfirmado.Banco_Bol, BoletoConfirmado.SeuNum_Bol ")
             objPropostaRecebAuto.Joins.Add(strQuery.ToString(), "UltimoBoleto", DAL.JoinParameter.enumJoinType.JoinLeft, True)
-            objPropostaRecebAuto.Joins("UltimoBoleto").AddJoinCondition(objPropostaRecebAuto.Joins.Item(Repositorio.Boleto.ColumnNames.es.Collection), Repositorio.Boleto.Parameters.Banco_Bol, DAL.WhereParameter.Operand.Equal).JoinColumn = "Banco_Bol"
-            objPropostaRecebAuto.Joins("UltimoBoleto").AddJoinCondition(objPropostaRecebAuto.Joins.Item(Repositorio.Boleto.ColumnNames.es.Collection), Repositorio.Boleto.Parameters.SeuNum_Bol, DAL.WhereParameter.Operand.Equal).JoinColumn = "SeuNum_Bol"
+            objPropostaRecebAuto.Joins("UltimoBoleto").AddJoinCondition(objPropostaRecebAuto.Joins.Item("Boleto"), Repositorio.Boleto.Parameters.Banco_Bol, DAL.WhereParameter.Operand.Equal).JoinColumn = "Banco_Bol"
+            objPropostaRecebAuto.Joins("UltimoBoleto").AddJoinCondition(objPropostaRecebAuto.Joins.Item("Boleto"), Repositorio.Boleto.Parameters.SeuNum_Bol, DAL.WhereParameter.Operand.Equal).JoinColumn = "SeuNum_Bol"
 
-            objPropostaRecebAuto.Joins.Add(Repositorio.BoletoConfirmado.ColumnNames.es.Collection, DAL.JoinParameter.enumJoinType.JoinLeft)
-            objPropostaRecebAuto.Joins(Repositorio.BoletoConfirmado.ColumnNames.es.Collection).AddJoinCondition(objPropostaRecebAuto.Joins.Item("UltimoBoleto"), Repositorio.BoletoConfirmado.Parameters.Banco_Bol, DAL.WhereParameter.Operand.Equal).JoinColumn = "Banco_Bol"
-            objPropostaRecebAuto.Joins(Repositorio.BoletoConfirmado.ColumnNames.es.Collection).AddJoinCondition(objPropostaRecebAuto.Joins.Item("UltimoBoleto"), Repositorio.BoletoConfirmado.Parameters.SeuNum_Bol, DAL.WhereParameter.Operand.Equal).JoinColumn = "SeuNum_Bol"
-            objPropostaRecebAuto.Joins(Repositorio.BoletoConfirmado.ColumnNames.es.Collection).AddJoinCondition(objPropostaRecebAuto.Joins.Item("UltimoBoleto"), Repositorio.BoletoConfirmado.Parameters.Num_Bol, DAL.WhereParameter.Operand.Equal).JoinColumn = "Num_Bol"
+            objPropostaRecebAuto.Joins.Add("BoletoConfirmado", DAL.JoinParameter.enumJoinType.JoinLeft)
+            objPropostaRecebAuto.Joins("BoletoConfirmado").AddJoinCondition(objPropostaRecebAuto.Joins.Item("UltimoBoleto"), Repositorio.BoletoConfirmado.Parameters.Banco_Bol, DAL.WhereParameter.Operand.Equal).JoinColumn = "Banco_Bol"
+            objPropostaRecebAuto.Joins("BoletoConfirmado").AddJoinCondition(objPropostaRecebAuto.Joins.Item("UltimoBoleto"), Repositorio.BoletoConfirmado.Parameters.SeuNum_Bol, DAL.WhereParameter.Operand.Equal).JoinColumn = "SeuNum_Bol"
+            objPropostaRecebAuto.Joins("BoletoConfirmado").AddJoinCondition(objPropostaRecebAuto.Joins.Item("UltimoBoleto"), Repositorio.BoletoConfirmado.Parameters.Num_Bol, DAL.WhereParameter.Operand.Equal).JoinColumn = "Num_Bol"
 
             If mostrarApenasUltimoBoleto Then
 
@@ -321,8 +321,8 @@ Partial Public Class GerBoleto
                 cond.Append("  " & vbTab & vbTab & "AND RecebAuto.Banco_Rea = Boleto.Banco_Bol  ")
                 cond.Append("  " & vbTab & vbTab & ") RA  ")
                 objPropostaRecebAuto.Joins.Add(cond.ToString(), "UltimoBolet", DAL.JoinParameter.enumJoinType.JoinInner, True)
-                objPropostaRecebAuto.Joins("UltimoBolet").AddJoinCondition(objPropostaRecebAuto.Joins.Item(Repositorio.Boleto.ColumnNames.es.Collection), Repositorio.BoletoConfirmado.Parameters.SeuNum_Bol, DAL.WhereParameter.Operand.Equal).JoinColumn = "SeuNum_Bol"
-                objPropostaRecebAuto.Joins("UltimoBolet").AddJoinCondition(objPropostaRecebAuto.Joins.Item(Repositorio.Boleto.ColumnNames.es.Collection), Repositorio.BoletoConfirmado.Parameters.Banco_Bol, DAL.WhereParameter.Operand.Equal).JoinColumn = "Banco_Bol"
+                objPropostaRecebAuto.Joins("UltimoBolet").AddJoinCondition(objPropostaRecebAuto.Joins.Item("Boleto"), Repositorio.BoletoConfirmado.Parameters.SeuNum_Bol, DAL.WhereParameter.Operand.Equal).JoinColumn = "SeuNum_Bol"
+                objPropostaRecebAuto.Joins("UltimoBolet").AddJoinCondition(objPropostaRecebAuto.Joins.Item("Boleto"), Repositorio.BoletoConfirmado.Parameters.Banco_Bol, DAL.WhereParameter.Operand.Equal).JoinColumn = "Banco_Bol"
                 objPropostaRecebAuto.Joins("UltimoBolet").AddJoinCondition(objPropostaRecebAuto.Joins.Item(""), DAL.UAUADODBUtil.CriaADODBAParameter("@1", SqlDbType.Int, 0), DAL.WhereParameter.Operand.Equal).JoinColumn = "RowNumber"
 
             End If

@@ -13,6 +13,17 @@ Partial Public Class GerBoleto
 
 #Region " Métodos Privados "
 
+    ''' <summary>Tipo_cfg of a ConfigEmpresas row.</summary>
+    Public Enum ConfiguracaoUAU As Byte
+        ''' <summary>The banks' Febraban settings (WInst…TipoCob), keyed by the bank in CodTipo_cfg.</summary>
+        Febraba = 3
+    End Enum
+
+    ''' <summary>StatusImpres_cbc of a wallet.</summary>
+    Public Enum enumTipoImpressao As Byte
+        Teste = 0
+    End Enum
+
     ''' <summary>
     ''' Returns "(BOLETO EM TESTE) " when the wallet's print status is Teste, otherwise an empty
     ''' string. The wallet and charging type come from the slip's collection parameters when the

@@ -13,7 +13,7 @@ Namespace ConsultasGerais
 
         Public ReadOnly Property Descricao As String Implements IEscolhaTipoParametro.Descricao
             Get
-                Return Enumeradores.EscolhasBusca.BancoContaBanco & " - Banco - Conta do Banco"
+                Return Enumeradores.OrigemDados.BancoContaBanco & " - Banco - Conta do Banco"
             End Get
         End Property
 

@@ -13,7 +13,7 @@ Namespace ConsultasGerais
 
         Public ReadOnly Property Descricao As String Implements IEscolhaTipoParametro.Descricao
             Get
-                Return Enumeradores.EscolhasBusca.BancoNumero & " - Banco - Número"
+                Return Enumeradores.OrigemDados.BancoNum & " - Banco - Número"
             End Get
         End Property
 

@@ -13,7 +13,7 @@ Namespace ConsultasGerais
 
         Public ReadOnly Property Descricao As String Implements IEscolhaTipoParametro.Descricao
             Get
-                Return Enumeradores.EscolhasBusca.CAP & " - CAP"
+                Return Enumeradores.OrigemDados.CAP & " - CAP"
             End Get
         End Property
 

@@ -15,7 +15,7 @@ Namespace ConsultasGerais
 
         Public ReadOnly Property Descricao As String Implements IEscolhaTipoParametro.Descricao
             Get
-                Return Enumeradores.EscolhasBusca.ContaBanco & " - Conta do Banco"
+                Return Enumeradores.OrigemDados.ContaBanco & " - Conta do Banco"
             End Get
         End Property
 

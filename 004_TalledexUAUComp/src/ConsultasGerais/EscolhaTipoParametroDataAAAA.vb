@@ -14,7 +14,7 @@ Namespace ConsultasGerais
 
         Public ReadOnly Property Descricao As String Implements IEscolhaTipoParametro.Descricao
             Get
-                Return Enumeradores.EscolhasBusca.DataAAAA & " - Data - aaaa"
+                Return Enumeradores.OrigemDados.DataAAAA & " - Data - aaaa"
             End Get
         End Property
 

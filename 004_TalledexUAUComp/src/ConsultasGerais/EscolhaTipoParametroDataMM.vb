@@ -14,7 +14,7 @@ Namespace ConsultasGerais
 
         Public ReadOnly Property Descricao As String Implements IEscolhaTipoParametro.Descricao
             Get
-                Return Enumeradores.EscolhasBusca.DataMM & " - Data - mm"
+                Return Enumeradores.OrigemDados.DataMM & " - Data - mm"
             End Get
         End Property
 

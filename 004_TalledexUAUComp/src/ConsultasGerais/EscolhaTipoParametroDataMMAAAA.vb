@@ -14,7 +14,7 @@ Namespace ConsultasGerais
 
         Public ReadOnly Property Descricao As String Implements IEscolhaTipoParametro.Descricao
             Get
-                Return Enumeradores.EscolhasBusca.DataMMAAAA & " - Data - mm/aaaa"
+                Return Enumeradores.OrigemDados.DataMMAAAA & " - Data - mm/aaaa"
             End Get
         End Property
 

@@ -13,7 +13,7 @@ Namespace ConsultasGerais
 
         Public ReadOnly Property Descricao As String Implements IEscolhaTipoParametro.Descricao
             Get
-                Return Enumeradores.EscolhasBusca.DataMMDDAAAA & " - Data - mm/dd/aaaa"
+                Return Enumeradores.OrigemDados.DataMMDDAAAA & " - Data - mm/dd/aaaa"
             End Get
         End Property
 

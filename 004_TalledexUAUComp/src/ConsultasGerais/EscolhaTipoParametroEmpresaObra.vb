@@ -145,7 +145,7 @@ Namespace ConsultasGerais
         ''' <remarks></remarks>
         Public Function BuscarDados(parametros As ListParametroConsulta) As UAUADODB.Recordset
 
-            Dim objGerObras As New Talledex.UAU.DAL.GerObras
+            Dim objGerObras As New Talledex.UAU.Comp.GerObras
 
             Dim strUsuario As String = ""
 

@@ -142,7 +142,7 @@ Namespace ConsultasGerais
 
             ' parametros is never read, so Nothing may be passed. The lookup always receives an
             ' empty filter argument.
-            Dim objGerLocalidade As New Talledex.UAU.DAL.GerLocalidade
+            Dim objGerLocalidade As New Talledex.UAU.Comp.GerLocalidade
 
             ' CType throws InvalidCastException if the returned object is not a BusinessEntity.
             Return CType(objGerLocalidade.ConsultarCadastroUF(""), Talledex.UAU.DAL.BusinessEntity).DefaultView

@@ -101,7 +101,7 @@ Namespace ConsultasGerais
         ''' </summary>
         Public Function BuscarDados(parametros As ListParametroConsulta) As UAUADODB.Recordset
 
-            Dim objInsumoGeral As New Talledex.UAU.DAL.GerInsumosGeral
+            Dim objInsumoGeral As New Talledex.UAU.Comp.GerInsumosGeral
 
             ' CType throws InvalidCastException if the returned object is not a BusinessEntity.
             Return CType(objInsumoGeral.ConsultarTodosInsumos(), Talledex.UAU.DAL.BusinessEntity).DefaultView

@@ -111,7 +111,7 @@ Namespace ConsultasGerais
 
         Public Function BuscarDados(parametros As ListParametroConsulta) As UAUADODB.Recordset
 
-            Dim objGerObras As New Talledex.UAU.DAL.GerObras
+            Dim objGerObras As New Talledex.UAU.Comp.GerObras
 
             Dim strUsuario As String = ""
             Dim strEmpresa As String = ""

@@ -116,7 +116,7 @@ Namespace ConsultasGerais
 
         Public Function BuscarDados(parametros As ListParametroConsulta) As UAUADODB.Recordset
 
-            Dim objGerObras As New Talledex.UAU.DAL.GerObras
+            Dim objGerObras As New Talledex.UAU.Comp.GerObras
 
             Dim strUsuario As String = ""
 

@@ -102,7 +102,7 @@ Namespace ConsultasGerais
         ''' </summary>
         Public Function BuscarDados(parametros As ListParametroConsulta) As UAUADODB.Recordset
 
-            Dim objGerQuestionario As New Talledex.UAU.DAL.GerQuestionario
+            Dim objGerQuestionario As New Talledex.UAU.Comp.GerQuestionario
 
             ' CType throws InvalidCastException if the returned object is not a BusinessEntity.
             Return CType(objGerQuestionario.ConsultarTodasPerguntasFormularios(), Talledex.UAU.DAL.BusinessEntity).DefaultView

@@ -281,7 +281,7 @@ Public Class GerPessoasImpDados
     Private Function ListaDeCamposPessoa(ByVal pes As Pessoa) As GerPessoasImpDados.Campos
         Dim Lista As New GerPessoasImpDados.Campos()
         Dim PermiteEmBranco As Boolean = True
-        Dim configImpDados As Utilitarios.Seguranca.GerConfiguracoesUAU = New Utilitarios.Seguranca.GerConfiguracoesUAU()
+        Dim configImpDados As GerConfiguracoesUAU = New GerConfiguracoesUAU()
         Dim configGerais As Repositorio.ConfigGerais = New Repositorio.ConfigGerais()
 
         Try
@@ -816,7 +816,7 @@ Public Class GerPessoasImpDados
         Dim EmailDuplicado As System.Collections.Generic.List(Of Pessoa) = New System.Collections.Generic.List(Of Pessoa)
         Dim ResultadoExecucao As ResultadoExecucao = New ResultadoExecucao()
         Dim MensagemErro As Object = String.Empty
-        Dim ConfigGeraisUau As Utilitarios.Seguranca.GerConfiguracoesUAU = New Utilitarios.Seguranca.GerConfiguracoesUAU()
+        Dim ConfigGeraisUau As GerConfiguracoesUAU = New GerConfiguracoesUAU()
         Dim strEmail As String() = {}
 
         ResultadoExecucao.Sucesso = True
@@ -871,12 +871,12 @@ Public Class GerPessoasImpDados
     ''' before a single throw.
     ''' </summary>
     Private Function DadosValidosParaImportacaoDePessoas(ByVal usuarioLogado As String, ByVal listaPessoas As Pessoa()) As Boolean
-        Dim configGerais As Utilitarios.Seguranca.GerConfiguracoesUAU = New Utilitarios.Seguranca.GerConfiguracoesUAU()
+        Dim configGerais As GerConfiguracoesUAU = New GerConfiguracoesUAU()
         Dim Contador As Int16 = 0
         Dim msgErroGeral As System.Text.StringBuilder = New System.Text.StringBuilder()
         Dim mensagem_erro = New System.Text.StringBuilder()
-        Dim Pessoas As Repositorio.GerPessoas = New Repositorio.GerPessoas()
-        Dim ResultadoExecucao As Utilitarios.Seguranca.ResultadoExecucao = New Utilitarios.Seguranca.ResultadoExecucao()
+        Dim Pessoas As GerPessoas = New GerPessoas()
+        Dim ResultadoExecucao As ResultadoExecucao = New ResultadoExecucao()
         Dim MsgValidacaoEndereco As String
 
         Try
@@ -1328,7 +1328,7 @@ Public Class GerPessoasImpDados
                 'Código Pessoa
                 .Cod_pes = codPes
                 'Nome Pessoa
-                .Nome_pes = Utils.MetodosGerais.TrocarCaracteresEspeciais(pesImp.Nome_pes)
+                .Nome_pes = MetodosGerais.TrocarCaracteresEspeciais(pesImp.Nome_pes)
                 'Fisica(0)/Juridica(1)
                 .Tipo_pes = pesImp.Tipo_pes
                 'Cpf_pes
@@ -1341,15 +1341,15 @@ Public Class GerPessoasImpDados
                     .Dtnasc_pes = pesImp.DtNasc_pes.Date
                 End If
                 'NomeFant_Pes
-                .NomeFant_Pes = Utils.MetodosGerais.TrocarCaracteresEspeciais(pesImp.NomeFant_pes)
+                .NomeFant_Pes = MetodosGerais.TrocarCaracteresEspeciais(pesImp.NomeFant_pes)
                 'InscrMunic_pes
-                .InscrMunic_pes = Utils.MetodosGerais.TrocarCaracteresEspeciais(pesImp.InscrMunic_pes)
+                .InscrMunic_pes = MetodosGerais.TrocarCaracteresEspeciais(pesImp.InscrMunic_pes)
                 'Inscrest_pes
-                .Inscrest_pes = Utils.MetodosGerais.TrocarCaracteresEspeciais(pesImp.InscrEst_pes)
+                .Inscrest_pes = MetodosGerais.TrocarCaracteresEspeciais(pesImp.InscrEst_pes)
                 'Email_pes
-                .Email_pes = Utils.MetodosGerais.TrocarCaracteresEspeciais(pesImp.Email_pes)
+                .Email_pes = MetodosGerais.TrocarCaracteresEspeciais(pesImp.Email_pes)
                 'EndWWW_pes
-                .EndWWW_pes = Utils.MetodosGerais.TrocarCaracteresEspeciais(pesImp.EndWWW_pes)
+                .EndWWW_pes = MetodosGerais.TrocarCaracteresEspeciais(pesImp.EndWWW_pes)
                 'CadastradoPrefeituraGyn_pes
                 .CadastradoPrefeituraGyn_pes = pesImp.CadastradoPrefeituraGyn_pes
                 'HabilitadoRiscoSacado_pes
@@ -1362,7 +1362,7 @@ Public Class GerPessoasImpDados
                 Case Enumeradores.AcaoRegistro.Inserir
                     ' New persons are created active and external, with the importing user and
                     ' today's date.
-                    pessoasInfo.Status_pes = Enumeradores.CadastroSituacao.Ativo
+                    pessoasInfo.Status_pes = Repositorio.Pessoas.StatusPessoa.Ativo
                     pessoasInfo.IntExt_pes = Enumeradores.TipoCadastro.Externo
                     pessoasInfo.UsrCad_pes = usuarioLogado
                     pessoasInfo.Dtcad_pes = DateTime.Today
@@ -1518,8 +1518,8 @@ Public Class GerPessoasImpDados
         Dim funcionario As New SalarioFunc
         Dim gerIndices As New GerIndices
 
-        Dim configGerais As Utilitarios.Seguranca.GerConfiguracoesUAU
-        configGerais = New Utilitarios.Seguranca.GerConfiguracoesUAU()
+        Dim configGerais As GerConfiguracoesUAU
+        configGerais = New GerConfiguracoesUAU()
 
         ' All persons, their sub-records and their phones are written in one transaction of the
         ' current thread. Any exception rolls back the entire list, not only the failing person.
@@ -1536,7 +1536,7 @@ Public Class GerPessoasImpDados
                     Ocorrencia = Enumeradores.AcaoRegistro.Inserir
                     PessoasInfo = Nothing
                 Else
-                    PessoasRepos = Pessoas.ConsultarPessoasPorCpfCnpj(pesImp.Cpf_pes, If(configGerais.ConfigValidarCpfCnpjPesInativa, EnumStatus.Ativos_nconsidera_pessoas_inativas, EnumStatus.Todos))
+                    PessoasRepos = Pessoas.ConsultarPessoasPorCpfCnpj(pesImp.Cpf_pes, If(configGerais.ConfigValidarCpfCnpjPesInativa, EnumStatus.Ativos, EnumStatus.Ambos))
                     PessoasInfo = PessoasRepos.GetInfoData()
 
                     ' Zero matches insert a new person and exactly one match updates that person.
@@ -1864,14 +1864,14 @@ Public Class GerPessoasImpDados
                 'Código pessoa
                 .Cod_pf = codPes
                 'NumPro_pf
-                .NumPro_pf = Utils.MetodosGerais.TrocarCaracteresEspeciais(pesImp.PesFis.NumPro_pf)
+                .NumPro_pf = MetodosGerais.TrocarCaracteresEspeciais(pesImp.PesFis.NumPro_pf)
                 If String.IsNullOrEmpty(pesImp.PesFis.NumPro_pf) Then
                     .SetColumnNull("NumPro_pf")
                 Else
                     .NumPro_pf = pesImp.PesFis.NumPro_pf
                 End If
                 'Cargo_pf
-                .Cargo_pf = Utils.MetodosGerais.TrocarCaracteresEspeciais(pesImp.PesFis.Cargo_pf)
+                .Cargo_pf = MetodosGerais.TrocarCaracteresEspeciais(pesImp.PesFis.Cargo_pf)
                 'Dtadm_pf
                 If pesImp.PesFis.Dtadm_pf = Date.MinValue OrElse pesImp.PesFis.Dtadm_pf = CDate("#12:00:00 AM#") Then
                     .SetColumnNull("Dtadm_pf")
@@ -1902,24 +1902,24 @@ Public Class GerPessoasImpDados
                     ' neighbouring optional columns.
                     .Naturalid_pf = ""
                 Else
-                    .Naturalid_pf = Utils.MetodosGerais.TrocarCaracteresEspeciais(pesImp.PesFis.Naturalid_pf)
+                    .Naturalid_pf = MetodosGerais.TrocarCaracteresEspeciais(pesImp.PesFis.Naturalid_pf)
                 End If
                 'UfNasc_pf
                 If String.IsNullOrEmpty(pesImp.PesFis.UfNasc_pf) Then
                     .SetColumnNull("UfNasc_pf")
                 Else
-                    .UfNasc_pf = Utils.MetodosGerais.TrocarCaracteresEspeciais(pesImp.PesFis.UfNasc_pf)
+                    .UfNasc_pf = MetodosGerais.TrocarCaracteresEspeciais(pesImp.PesFis.UfNasc_pf)
                 End If
                 'CidadeNat_pf
                 .CidadeNat_pf = pesImp.PesFis.CidadeNat_pf
                 'Nacion_pf
-                .Nacion_pf = Utils.MetodosGerais.TrocarCaracteresEspeciais(pesImp.PesFis.Nacion_pf)
+                .Nacion_pf = MetodosGerais.TrocarCaracteresEspeciais(pesImp.PesFis.Nacion_pf)
                 'CodNacao_pf
                 .CodNacao_pf = pesImp.PesFis.CodNacao_pf
                 'Mae_pf
-                .Mae_pf = Utils.MetodosGerais.TrocarCaracteresEspeciais(pesImp.PesFis.Mae_pf)
+                .Mae_pf = MetodosGerais.TrocarCaracteresEspeciais(pesImp.PesFis.Mae_pf)
                 'Pai_pf
-                .Pai_pf = Utils.MetodosGerais.TrocarCaracteresEspeciais(pesImp.PesFis.Pai_pf)
+                .Pai_pf = MetodosGerais.TrocarCaracteresEspeciais(pesImp.PesFis.Pai_pf)
                 'UE_pf
                 .UniaoEstavel_pf = pesImp.PesFis.UniaoEstavel_pf
             End With
@@ -1936,7 +1936,7 @@ Public Class GerPessoasImpDados
 
             PessoasDocInfo.CodPes_Doc = codPes
             PessoasDocInfo.Tipo_Doc = 1
-            PessoasDocInfo.Registro_Doc = Utils.MetodosGerais.TrocarCaracteresEspeciais(pesImp.PessoaDocCI.Registro_Doc)
+            PessoasDocInfo.Registro_Doc = MetodosGerais.TrocarCaracteresEspeciais(pesImp.PessoaDocCI.Registro_Doc)
             'DataEmissao_Doc
             If pesImp.PessoaDocCI.DataEmissao_Doc = Date.MinValue Then
                 PessoasDocInfo.SetColumnNull("DataEmissao_Doc")
@@ -2327,7 +2327,7 @@ Public Class GerPessoasImpDados
     Private Function CamposPessoasVendaValidos(ByVal numLinha As Int16, ByVal pesVenda As Talledex.UAU.Comp.ImportaDados.Pessoa) As System.Text.StringBuilder
         Dim Lista As New GerPessoasImpDados.Campos
         Dim mensagem_erro As New System.Text.StringBuilder
-        Dim Pessoas As New Repositorio.GerPessoas
+        Dim Pessoas As New GerPessoas
         Dim Cidades As New Repositorio.Cidades
         Dim UFs As New Repositorio.CadastroUF
 
@@ -2524,10 +2524,10 @@ Public Class GerPessoasImpDados
                 'Código pessoa
                 .Cod_pj = codPes
                 'Contato_pj
-                .Contato_pj = Utils.MetodosGerais.TrocarCaracteresEspeciais(pesImp.PesJur.Contato_pj)
+                .Contato_pj = MetodosGerais.TrocarCaracteresEspeciais(pesImp.PesJur.Contato_pj)
 
                 'Contato2_pj
-                .Contato2_pj = Utils.MetodosGerais.TrocarCaracteresEspeciais(pesImp.PesJur.Contato2_pj)
+                .Contato2_pj = MetodosGerais.TrocarCaracteresEspeciais(pesImp.PesJur.Contato2_pj)
             End With
 
             Select Case Ocorrencia
@@ -2757,60 +2757,60 @@ Public Class GerPessoasImpDados
 
                     Case Enumeradores.TipoEnderecoPessoa.Principal
                         'Bairro_pend
-                        .Bairro_pend = Utils.MetodosGerais.TrocarCaracteresEspeciais(pesImp.PesEnderecoPrincipal.Bairro_pend)
+                        .Bairro_pend = MetodosGerais.TrocarCaracteresEspeciais(pesImp.PesEnderecoPrincipal.Bairro_pend)
                         'CEP_pend
-                        .CEP_pend = Utils.MetodosGerais.TrocarCaracteresEspeciais(pesImp.PesEnderecoPrincipal.CEP_pend)
+                        .CEP_pend = MetodosGerais.TrocarCaracteresEspeciais(pesImp.PesEnderecoPrincipal.CEP_pend)
 
                         'Cidade_pend
-                        .Cidade_pend = Utils.MetodosGerais.TrocarCaracteresEspeciais(pesImp.PesEnderecoPrincipal.Cidade_pend)
+                        .Cidade_pend = MetodosGerais.TrocarCaracteresEspeciais(pesImp.PesEnderecoPrincipal.Cidade_pend)
                         'ReferEnd_pend
-                        .ReferEnd_pend = Utils.MetodosGerais.TrocarCaracteresEspeciais(pesImp.PesEnderecoPrincipal.ReferEnd_pend)
+                        .ReferEnd_pend = MetodosGerais.TrocarCaracteresEspeciais(pesImp.PesEnderecoPrincipal.ReferEnd_pend)
                         'ComplEndereco_pend
-                        .ComplEndereco_pend = Utils.MetodosGerais.TrocarCaracteresEspeciais(pesImp.PesEnderecoPrincipal.ComplEndereco_pend)
+                        .ComplEndereco_pend = MetodosGerais.TrocarCaracteresEspeciais(pesImp.PesEnderecoPrincipal.ComplEndereco_pend)
                         'Endereco_pend
-                        .Endereco_pend = Utils.MetodosGerais.TrocarCaracteresEspeciais(pesImp.PesEnderecoPrincipal.Endereco_pend)
+                        .Endereco_pend = MetodosGerais.TrocarCaracteresEspeciais(pesImp.PesEnderecoPrincipal.Endereco_pend)
                         'NumEnd_pend
-                        .NumEnd_pend = Utils.MetodosGerais.TrocarCaracteresEspeciais(pesImp.PesEnderecoPrincipal.NumEnd_pend)
+                        .NumEnd_pend = MetodosGerais.TrocarCaracteresEspeciais(pesImp.PesEnderecoPrincipal.NumEnd_pend)
                         'UF_pend
-                        .UF_pend = Utils.MetodosGerais.TrocarCaracteresEspeciais(pesImp.PesEnderecoPrincipal.UF_pend)
+                        .UF_pend = MetodosGerais.TrocarCaracteresEspeciais(pesImp.PesEnderecoPrincipal.UF_pend)
                         'Proprio_pend
                         .Proprio_pend = 0
 
                     Case Enumeradores.TipoEnderecoPessoa.Cobranca
                         'Bairro_pend
-                        .Bairro_pend = Utils.MetodosGerais.TrocarCaracteresEspeciais(pesImp.PesEnderecoCobranca.Bairro_pend)
+                        .Bairro_pend = MetodosGerais.TrocarCaracteresEspeciais(pesImp.PesEnderecoCobranca.Bairro_pend)
                         'CEP_pend
-                        .CEP_pend = Utils.MetodosGerais.TrocarCaracteresEspeciais(pesImp.PesEnderecoCobranca.CEP_pend)
+                        .CEP_pend = MetodosGerais.TrocarCaracteresEspeciais(pesImp.PesEnderecoCobranca.CEP_pend)
                         'Cidade_pend
-                        .Cidade_pend = Utils.MetodosGerais.TrocarCaracteresEspeciais(pesImp.PesEnderecoCobranca.Cidade_pend)
+                        .Cidade_pend = MetodosGerais.TrocarCaracteresEspeciais(pesImp.PesEnderecoCobranca.Cidade_pend)
                         'ReferEnd_pend
-                        .ReferEnd_pend = Utils.MetodosGerais.TrocarCaracteresEspeciais(pesImp.PesEnderecoCobranca.ReferEnd_pend)
+                        .ReferEnd_pend = MetodosGerais.TrocarCaracteresEspeciais(pesImp.PesEnderecoCobranca.ReferEnd_pend)
                         'ComplEndereco_pend
-                        .ComplEndereco_pend = Utils.MetodosGerais.TrocarCaracteresEspeciais(pesImp.PesEnderecoCobranca.ComplEndereco_pend)
+                        .ComplEndereco_pend = MetodosGerais.TrocarCaracteresEspeciais(pesImp.PesEnderecoCobranca.ComplEndereco_pend)
                         'Endereco_pend
-                        .Endereco_pend = Utils.MetodosGerais.TrocarCaracteresEspeciais(pesImp.PesEnderecoCobranca.Endereco_pend)
+                        .Endereco_pend = MetodosGerais.TrocarCaracteresEspeciais(pesImp.PesEnderecoCobranca.Endereco_pend)
                         'NumEnd_pend
-                        .NumEnd_pend = Utils.MetodosGerais.TrocarCaracteresEspeciais(pesImp.PesEnderecoCobranca.NumEnd_pend)
+                        .NumEnd_pend = MetodosGerais.TrocarCaracteresEspeciais(pesImp.PesEnderecoCobranca.NumEnd_pend)
                         'UF_pend
-                        .UF_pend = Utils.MetodosGerais.TrocarCaracteresEspeciais(pesImp.PesEnderecoCobranca.UF_pend)
+                        .UF_pend = MetodosGerais.TrocarCaracteresEspeciais(pesImp.PesEnderecoCobranca.UF_pend)
 
                     Case Enumeradores.TipoEnderecoPessoa.Comercial
                         'Bairro_pend
-                        .Bairro_pend = Utils.MetodosGerais.TrocarCaracteresEspeciais(pesImp.PesEnderecoComercial.Bairro_pend)
+                        .Bairro_pend = MetodosGerais.TrocarCaracteresEspeciais(pesImp.PesEnderecoComercial.Bairro_pend)
                         'CEP_pend
-                        .CEP_pend = Utils.MetodosGerais.TrocarCaracteresEspeciais(pesImp.PesEnderecoComercial.CEP_pend)
+                        .CEP_pend = MetodosGerais.TrocarCaracteresEspeciais(pesImp.PesEnderecoComercial.CEP_pend)
                         'Cidade_pend
-                        .Cidade_pend = Utils.MetodosGerais.TrocarCaracteresEspeciais(pesImp.PesEnderecoComercial.Cidade_pend)
+                        .Cidade_pend = MetodosGerais.TrocarCaracteresEspeciais(pesImp.PesEnderecoComercial.Cidade_pend)
                         'ReferEnd_pend
-                        .ReferEnd_pend = Utils.MetodosGerais.TrocarCaracteresEspeciais(pesImp.PesEnderecoComercial.ReferEnd_pend)
+                        .ReferEnd_pend = MetodosGerais.TrocarCaracteresEspeciais(pesImp.PesEnderecoComercial.ReferEnd_pend)
                         'ComplEndereco_pend
-                        .ComplEndereco_pend = Utils.MetodosGerais.TrocarCaracteresEspeciais(pesImp.PesEnderecoComercial.ComplEndereco_pend)
+                        .ComplEndereco_pend = MetodosGerais.TrocarCaracteresEspeciais(pesImp.PesEnderecoComercial.ComplEndereco_pend)
                         'Endereco_pend
-                        .Endereco_pend = Utils.MetodosGerais.TrocarCaracteresEspeciais(pesImp.PesEnderecoComercial.Endereco_pend)
+                        .Endereco_pend = MetodosGerais.TrocarCaracteresEspeciais(pesImp.PesEnderecoComercial.Endereco_pend)
                         'NumEnd_pend
-                        .NumEnd_pend = Utils.MetodosGerais.TrocarCaracteresEspeciais(pesImp.PesEnderecoComercial.NumEnd_pend)
+                        .NumEnd_pend = MetodosGerais.TrocarCaracteresEspeciais(pesImp.PesEnderecoComercial.NumEnd_pend)
                         'UF_pend
-                        .UF_pend = Utils.MetodosGerais.TrocarCaracteresEspeciais(pesImp.PesEnderecoComercial.UF_pend)
+                        .UF_pend = MetodosGerais.TrocarCaracteresEspeciais(pesImp.PesEnderecoComercial.UF_pend)
 
                         'Tratamento para Código da empresa
                         '***********************************
@@ -2818,7 +2818,7 @@ Public Class GerPessoasImpDados
                             .SetColumnNull("CodEmp_pend")
                         Else
                             'CodEmp_pend
-                            .CodEmp_pend = Utils.MetodosGerais.TrocarCaracteresEspeciais(pesImp.PesEnderecoComercial.CodEmp_pend)
+                            .CodEmp_pend = MetodosGerais.TrocarCaracteresEspeciais(pesImp.PesEnderecoComercial.CodEmp_pend)
                         End If
 
 
@@ -2826,11 +2826,11 @@ Public Class GerPessoasImpDados
                             .SetColumnNull("NomeEmp_pend")
                         Else
                             'NomeEmp_pend
-                            .NomeEmp_pend = Utils.MetodosGerais.TrocarCaracteresEspeciais(pesImp.PesEnderecoComercial.NomeEmp_pend)
+                            .NomeEmp_pend = MetodosGerais.TrocarCaracteresEspeciais(pesImp.PesEnderecoComercial.NomeEmp_pend)
                         End If
 
                         'TipoEndEmp_pend
-                        .TipoEndEmp_pend = CByte(Utils.MetodosGerais.TrocarCaracteresEspeciais(pesImp.PesEnderecoComercial.TipoEndEmp_pend.ToString()))
+                        .TipoEndEmp_pend = CByte(MetodosGerais.TrocarCaracteresEspeciais(pesImp.PesEnderecoComercial.TipoEndEmp_pend.ToString()))
 
                         '************************************************
 
@@ -3098,14 +3098,14 @@ Public Class GerPessoasImpDados
                     ' IIf below.
                     .Nome_pes = CType(IIf(String.IsNullOrEmpty(tcPes.Descricao),
                                            String.Empty,
-                                           Utils.MetodosGerais.TrocarCaracteresEspeciais((tcPes.Descricao.Trim()))), String)
+                                           MetodosGerais.TrocarCaracteresEspeciais((tcPes.Descricao.Trim()))), String)
                 End If
 
                 'cpf_pes
                 If tcPes.CpfCnpj.Item IsNot Nothing Then
                     .Cpf_pes = CType(IIf(String.IsNullOrEmpty(tcPes.CpfCnpj.Item),
                                           String.Empty,
-                                          Utils.MetodosGerais.TrocarCaracteresEspeciais(tcPes.CpfCnpj.Item.Trim())), String)
+                                          MetodosGerais.TrocarCaracteresEspeciais(tcPes.CpfCnpj.Item.Trim())), String)
                 End If
                 'Tipo_pes
                 .Tipo_pes = CByte(tcPes.FisJur)
@@ -3115,35 +3115,35 @@ Public Class GerPessoasImpDados
                 If tcPes.NomeFantasia IsNot Nothing Then
                     .NomeFant_pes = CType(IIf(String.IsNullOrEmpty(tcPes.NomeFantasia),
                                            String.Empty,
-                                           Utils.MetodosGerais.TrocarCaracteresEspeciais(tcPes.NomeFantasia.Trim())), String)
+                                           MetodosGerais.TrocarCaracteresEspeciais(tcPes.NomeFantasia.Trim())), String)
                 End If
 
                 'InscrMunic_pes
                 If tcPes.InscMunicipal IsNot Nothing Then
                     .InscrMunic_pes = CType(IIf(String.IsNullOrEmpty(tcPes.InscMunicipal),
                                              String.Empty,
-                                             Utils.MetodosGerais.TrocarCaracteresEspeciais(tcPes.InscMunicipal.Trim())), String)
+                                             MetodosGerais.TrocarCaracteresEspeciais(tcPes.InscMunicipal.Trim())), String)
                 End If
 
                 'Inscrest_pes
                 If tcPes.InscEstadual IsNot Nothing Then
                     .InscrEst_pes = CType(IIf(String.IsNullOrEmpty(tcPes.InscEstadual),
                                          String.Empty,
-                                         Utils.MetodosGerais.TrocarCaracteresEspeciais(tcPes.InscEstadual.Trim())), String)
+                                         MetodosGerais.TrocarCaracteresEspeciais(tcPes.InscEstadual.Trim())), String)
                 End If
 
                 'Email_pes
                 If tcPes.Email IsNot Nothing Then
                     .Email_pes = CType(IIf(String.IsNullOrEmpty(tcPes.Email),
                                              String.Empty,
-                                             Utils.MetodosGerais.TrocarCaracteresEspeciais(tcPes.Email.Trim())), String)
+                                             MetodosGerais.TrocarCaracteresEspeciais(tcPes.Email.Trim())), String)
                 End If
 
                 'EndWWW_pes
                 If tcPes.HomePage IsNot Nothing Then
                     .EndWWW_pes = CType(IIf(String.IsNullOrEmpty(tcPes.HomePage),
                                              String.Empty,
-                                             Utils.MetodosGerais.TrocarCaracteresEspeciais(tcPes.HomePage.Trim())), String)
+                                             MetodosGerais.TrocarCaracteresEspeciais(tcPes.HomePage.Trim())), String)
                 End If
 
                 'CadastradoPrefeituraGyn_pes não é preenchido
@@ -3154,13 +3154,13 @@ Public Class GerPessoasImpDados
                 If tcPes.PessoaJuridica.Contato1 IsNot Nothing Then
                     .PesJur.Contato_pj = CType(IIf(String.IsNullOrEmpty(tcPes.PessoaJuridica.Contato1),
                                                 String.Empty,
-                                                Utils.MetodosGerais.TrocarCaracteresEspeciais(tcPes.PessoaJuridica.Contato1.Trim())), String)
+                                                MetodosGerais.TrocarCaracteresEspeciais(tcPes.PessoaJuridica.Contato1.Trim())), String)
                 End If
                 'Contato2_pj
                 If tcPes.PessoaJuridica.Contato2 IsNot Nothing Then
                     .PesJur.Contato2_pj = CType(IIf(String.IsNullOrEmpty(tcPes.PessoaJuridica.Contato2),
                                                  String.Empty,
-                                                 Utils.MetodosGerais.TrocarCaracteresEspeciais(tcPes.PessoaJuridica.Contato2.Trim())), String)
+                                                 MetodosGerais.TrocarCaracteresEspeciais(tcPes.PessoaJuridica.Contato2.Trim())), String)
                 End If
 
 
@@ -3170,13 +3170,13 @@ Public Class GerPessoasImpDados
                 If tcPes.PessoaFisica.NumeroRG IsNot Nothing Then
                     .PessoaDocCI.Registro_Doc = CType(IIf(String.IsNullOrEmpty(tcPes.PessoaFisica.NumeroRG),
                                                            String.Empty,
-                                                           Utils.MetodosGerais.TrocarCaracteresEspeciais(tcPes.PessoaFisica.NumeroRG.Trim())), String)
+                                                           MetodosGerais.TrocarCaracteresEspeciais(tcPes.PessoaFisica.NumeroRG.Trim())), String)
                 End If
                 'OrgaoEmissor_Doc (OrgaoExpRG)
                 If tcPes.PessoaFisica.OrgaoExpRG IsNot Nothing Then
                     .PessoaDocCI.OrgaoEmissor_Doc = CType(IIf(String.IsNullOrEmpty(tcPes.PessoaFisica.OrgaoExpRG),
                                                            String.Empty,
-                                                           Utils.MetodosGerais.TrocarCaracteresEspeciais(tcPes.PessoaFisica.OrgaoExpRG.Trim())), String)
+                                                           MetodosGerais.TrocarCaracteresEspeciais(tcPes.PessoaFisica.OrgaoExpRG.Trim())), String)
                 End If
                 'DataEmissao_Doc (DataEmissaoRG)
                 .PessoaDocCI.DataEmissao_Doc = tcPes.PessoaFisica.DataEmissaoRG
@@ -3185,21 +3185,21 @@ Public Class GerPessoasImpDados
                 If tcPes.PessoaFisica.UfRG IsNot Nothing Then
                     .PessoaDocCI.UF_Doc = CType(IIf(String.IsNullOrEmpty(tcPes.PessoaFisica.UfRG),
                                                            String.Empty,
-                                                           Utils.MetodosGerais.TrocarCaracteresEspeciais(tcPes.PessoaFisica.UfRG.Trim())), String)
+                                                           MetodosGerais.TrocarCaracteresEspeciais(tcPes.PessoaFisica.UfRG.Trim())), String)
                 End If
 
                 'NumPro_pf (Profissao)
                 If tcPes.PessoaFisica.Profissao IsNot Nothing Then
                     .PesFis.NumPro_pf = CType(IIf(String.IsNullOrEmpty(tcPes.PessoaFisica.Profissao),
                                               String.Empty,
-                                              Utils.MetodosGerais.TrocarCaracteresEspeciais(tcPes.PessoaFisica.Profissao.Trim())), String)
+                                              MetodosGerais.TrocarCaracteresEspeciais(tcPes.PessoaFisica.Profissao.Trim())), String)
                 End If
 
                 'Cargo_pf (Cargo)
                 If tcPes.PessoaFisica.Cargo IsNot Nothing Then
                     .PesFis.Cargo_pf = CType(IIf(String.IsNullOrEmpty(tcPes.PessoaFisica.Cargo),
                                              String.Empty,
-                                             Utils.MetodosGerais.TrocarCaracteresEspeciais(tcPes.PessoaFisica.Cargo.Trim())), String)
+                                             MetodosGerais.TrocarCaracteresEspeciais(tcPes.PessoaFisica.Cargo.Trim())), String)
                 End If
 
                 'Dtadm_pf (DataAdmissao)
@@ -3209,21 +3209,21 @@ Public Class GerPessoasImpDados
                 If tcPes.PessoaFisica.Sexo IsNot Nothing Then
                     .PesFis.Sexo_pf = CType(IIf(String.IsNullOrEmpty(tcPes.PessoaFisica.Sexo),
                                              String.Empty,
-                                             Utils.MetodosGerais.TrocarCaracteresEspeciais(tcPes.PessoaFisica.Sexo.Trim())), String)
+                                             MetodosGerais.TrocarCaracteresEspeciais(tcPes.PessoaFisica.Sexo.Trim())), String)
                 End If
 
                 'Estciv_pf (EstadoCivil)
                 If tcPes.PessoaFisica.EstadoCivil IsNot Nothing Then
                     .PesFis.EstCiv_Pf = CType(IIf(String.IsNullOrEmpty(tcPes.PessoaFisica.EstadoCivil),
                                                  String.Empty,
-                                                 Utils.MetodosGerais.TrocarCaracteresEspeciais(tcPes.PessoaFisica.EstadoCivil.Trim())), String)
+                                                 MetodosGerais.TrocarCaracteresEspeciais(tcPes.PessoaFisica.EstadoCivil.Trim())), String)
                 End If
 
                 'RegCasamento_pf (RegimeCasamento)
                 If tcPes.PessoaFisica.RegimeCasamento IsNot Nothing Then
                     .PesFis.RegCasamento_Pf = CType(IIf(String.IsNullOrEmpty(tcPes.PessoaFisica.RegimeCasamento),
                                                          String.Empty,
-                                                         Utils.MetodosGerais.TrocarCaracteresEspeciais(tcPes.PessoaFisica.RegimeCasamento.Trim())), String)
+                                                         MetodosGerais.TrocarCaracteresEspeciais(tcPes.PessoaFisica.RegimeCasamento.Trim())), String)
                 End If
 
                 'Naturalid_pf (Naturalidade)
@@ -3240,28 +3240,28 @@ Public Class GerPessoasImpDados
                 If tcPes.PessoaFisica.UFNaturalidade IsNot Nothing Then
                     .PesFis.UfNasc_pf = CType(IIf(String.IsNullOrEmpty(tcPes.PessoaFisica.UFNaturalidade),
                                                      String.Empty,
-                                                     Utils.MetodosGerais.TrocarCaracteresEspeciais(tcPes.PessoaFisica.UFNaturalidade.Trim())), String)
+                                                     MetodosGerais.TrocarCaracteresEspeciais(tcPes.PessoaFisica.UFNaturalidade.Trim())), String)
                 End If
 
                 'Nacion_pf (Nacionalidade)
                 If tcPes.PessoaFisica.Nacionalidade IsNot Nothing Then
                     .PesFis.Nacion_pf = CType(IIf(String.IsNullOrEmpty(tcPes.PessoaFisica.Nacionalidade),
                                                      String.Empty,
-                                                     Utils.MetodosGerais.TrocarCaracteresEspeciais(tcPes.PessoaFisica.Nacionalidade.Trim())), String)
+                                                     MetodosGerais.TrocarCaracteresEspeciais(tcPes.PessoaFisica.Nacionalidade.Trim())), String)
                 End If
 
                 'Mae_pf (NomeMae)
                 If tcPes.PessoaFisica.NomeMae IsNot Nothing Then
                     .PesFis.Mae_pf = CType(IIf(String.IsNullOrEmpty(tcPes.PessoaFisica.NomeMae),
                                                      String.Empty,
-                                                     Utils.MetodosGerais.TrocarCaracteresEspeciais(tcPes.PessoaFisica.NomeMae.Trim())), String)
+                                                     MetodosGerais.TrocarCaracteresEspeciais(tcPes.PessoaFisica.NomeMae.Trim())), String)
                 End If
 
                 'Pai_pf (NomePai)
                 If tcPes.PessoaFisica.NomePai IsNot Nothing Then
                     .PesFis.Pai_pf = CType(IIf(String.IsNullOrEmpty(tcPes.PessoaFisica.NomePai),
                                                      String.Empty,
-                                                     Utils.MetodosGerais.TrocarCaracteresEspeciais(tcPes.PessoaFisica.NomePai.Trim())), String)
+                                                     MetodosGerais.TrocarCaracteresEspeciais(tcPes.PessoaFisica.NomePai.Trim())), String)
                 End If
 
                 'UniaoEstavel_pf (UniaoEstavel)
@@ -3272,28 +3272,28 @@ Public Class GerPessoasImpDados
                 If tcPes.Endereco IsNot Nothing Then
                     .PesEnderecoPrincipal.Endereco_pend = CType(IIf(String.IsNullOrEmpty(tcPes.Endereco),
                                                                      String.Empty,
-                                                                     Utils.MetodosGerais.TrocarCaracteresEspeciais(tcPes.Endereco.Trim()
+                                                                     MetodosGerais.TrocarCaracteresEspeciais(tcPes.Endereco.Trim()
                                                                      )), String)
                 End If
                 'Bairro_pend (Setor)
                 If tcPes.Setor IsNot Nothing Then
                     .PesEnderecoPrincipal.Bairro_pend = CType(IIf(String.IsNullOrEmpty(tcPes.Setor),
                                                                    String.Empty,
-                                                                   Utils.MetodosGerais.TrocarCaracteresEspeciais(tcPes.Setor.Trim()
+                                                                   MetodosGerais.TrocarCaracteresEspeciais(tcPes.Setor.Trim()
                                                                    )), String)
                 End If
                 'Cidade_pend (Cidade)
                 If tcPes.Cidade IsNot Nothing Then
                     .PesEnderecoPrincipal.Cidade_pend = CType(IIf(String.IsNullOrEmpty(tcPes.Cidade),
                                                                    String.Empty,
-                                                                   Utils.MetodosGerais.TrocarCaracteresEspeciais(tcPes.Cidade.Trim()
+                                                                   MetodosGerais.TrocarCaracteresEspeciais(tcPes.Cidade.Trim()
                                                                    )), String)
                 End If
                 'UF_pend (Uf)
                 If tcPes.Uf IsNot Nothing Then
                     .PesEnderecoPrincipal.UF_pend = CType(IIf(String.IsNullOrEmpty(tcPes.Uf),
                                                                String.Empty,
-                                                               Utils.MetodosGerais.TrocarCaracteresEspeciais(tcPes.Uf.Trim()
+                                                               MetodosGerais.TrocarCaracteresEspeciais(tcPes.Uf.Trim()
                                                                )), String)
                 End If
                 'CEP_pend (Cep)
@@ -3302,14 +3302,14 @@ Public Class GerPessoasImpDados
                 ElseIf tcPes.Cep IsNot Nothing Then
                     .PesEnderecoPrincipal.CEP_pend = CType(IIf(String.IsNullOrEmpty(tcPes.Cep),
                                                                 String.Empty,
-                                                                Utils.MetodosGerais.TrocarCaracteresEspeciais(tcPes.Cep.Trim()
+                                                                MetodosGerais.TrocarCaracteresEspeciais(tcPes.Cep.Trim()
                                                                     )), String)
                 End If
                 'NumEnd_pend (Numero)
                 If tcPes.Numero IsNot Nothing Then
                     .PesEnderecoPrincipal.NumEnd_pend = CType(IIf(String.IsNullOrEmpty(tcPes.Numero),
                                                                    String.Empty,
-                                                                   Utils.MetodosGerais.TrocarCaracteresEspeciais(tcPes.Numero.Trim()
+                                                                   MetodosGerais.TrocarCaracteresEspeciais(tcPes.Numero.Trim()
                                                                    )), String)
                 End If
 
@@ -3317,7 +3317,7 @@ Public Class GerPessoasImpDados
                 If tcPes.Complemento IsNot Nothing Then
                     .PesEnderecoPrincipal.ComplEndereco_pend = CType(IIf(String.IsNullOrEmpty(tcPes.Complemento),
                                                                           String.Empty,
-                                                                          Utils.MetodosGerais.TrocarCaracteresEspeciais(tcPes.Complemento.Trim()
+                                                                          MetodosGerais.TrocarCaracteresEspeciais(tcPes.Complemento.Trim()
                                                                           )), String)
                 End If
 
@@ -3325,7 +3325,7 @@ Public Class GerPessoasImpDados
                 If tcPes.Referencia IsNot Nothing Then
                     .PesEnderecoPrincipal.ReferEnd_pend = CType(IIf(String.IsNullOrEmpty(tcPes.Referencia),
                                                                  String.Empty,
-                                                                 Utils.MetodosGerais.TrocarCaracteresEspeciais(tcPes.Referencia.Trim()
+                                                                 MetodosGerais.TrocarCaracteresEspeciais(tcPes.Referencia.Trim()
                                                                  )), String)
                 End If
 
@@ -3338,25 +3338,25 @@ Public Class GerPessoasImpDados
                     If tcPes.EnderecoCobranca.Endereco IsNot Nothing Then
                         .PesEnderecoCobranca.Endereco_pend = CType(IIf(String.IsNullOrEmpty(tcPes.EnderecoCobranca.Endereco),
                                                                         String.Empty,
-                                                                        Utils.MetodosGerais.TrocarCaracteresEspeciais(tcPes.EnderecoCobranca.Endereco.Trim())), String)
+                                                                        MetodosGerais.TrocarCaracteresEspeciais(tcPes.EnderecoCobranca.Endereco.Trim())), String)
                     End If
                     'Bairro_pend (EnderecoCobranca.Bairro)
                     If tcPes.EnderecoCobranca.Bairro IsNot Nothing Then
                         .PesEnderecoCobranca.Bairro_pend = CType(IIf(String.IsNullOrEmpty(tcPes.EnderecoCobranca.Bairro),
                                                  String.Empty,
-                                                 Utils.MetodosGerais.TrocarCaracteresEspeciais(tcPes.EnderecoCobranca.Bairro.Trim())), String)
+                                                 MetodosGerais.TrocarCaracteresEspeciais(tcPes.EnderecoCobranca.Bairro.Trim())), String)
                     End If
                     'Cidade_pend (EnderecoCobranca.Cidade)
                     If tcPes.EnderecoCobranca.Cidade IsNot Nothing Then
                         .PesEnderecoCobranca.Cidade_pend = CType(IIf(String.IsNullOrEmpty(tcPes.EnderecoCobranca.Cidade),
                                                  String.Empty,
-                                                 Utils.MetodosGerais.TrocarCaracteresEspeciais(tcPes.EnderecoCobranca.Cidade.Trim())), String)
+                                                 MetodosGerais.TrocarCaracteresEspeciais(tcPes.EnderecoCobranca.Cidade.Trim())), String)
                     End If
                     'UF_pend (EnderecoCobranca.Uf)
                     If tcPes.EnderecoCobranca.Uf IsNot Nothing Then
                         .PesEnderecoCobranca.UF_pend = CType(IIf(String.IsNullOrEmpty(tcPes.EnderecoCobranca.Uf),
                                                  String.Empty,
-                                                 Utils.MetodosGerais.TrocarCaracteresEspeciais(tcPes.EnderecoCobranca.Uf.Trim())), String)
+                                                 MetodosGerais.TrocarCaracteresEspeciais(tcPes.EnderecoCobranca.Uf.Trim())), String)
                     End If
                     'CEP_pend (EnderecoCobranca.Cep)
                     If CDbl(tcPes.EnderecoCobranca.Cep) = 0 Then
@@ -3364,25 +3364,25 @@ Public Class GerPessoasImpDados
                     ElseIf tcPes.EnderecoCobranca.Cep IsNot Nothing Then
                         .PesEnderecoCobranca.CEP_pend = CType(IIf(String.IsNullOrEmpty(tcPes.EnderecoCobranca.Cep),
                                                  String.Empty,
-                                                 Utils.MetodosGerais.TrocarCaracteresEspeciais(tcPes.EnderecoCobranca.Cep.Trim())), String)
+                                                 MetodosGerais.TrocarCaracteresEspeciais(tcPes.EnderecoCobranca.Cep.Trim())), String)
                     End If
                     'NumEnd_pend (EnderecoCobranca.Numero)
                     If tcPes.EnderecoCobranca.Numero IsNot Nothing Then
                         .PesEnderecoCobranca.NumEnd_pend = CType(IIf(String.IsNullOrEmpty(tcPes.EnderecoCobranca.Numero),
                                                  String.Empty,
-                                                 Utils.MetodosGerais.TrocarCaracteresEspeciais(tcPes.EnderecoCobranca.Numero.Trim())), String)
+                                                 MetodosGerais.TrocarCaracteresEspeciais(tcPes.EnderecoCobranca.Numero.Trim())), String)
                     End If
                     'ComplEndereco_pend (EnderecoCobranca.Complemento)
                     If tcPes.EnderecoCobranca.Complemento IsNot Nothing Then
                         .PesEnderecoCobranca.ComplEndereco_pend = CType(IIf(String.IsNullOrEmpty(tcPes.EnderecoCobranca.Complemento),
                                                  String.Empty,
-                                                 Utils.MetodosGerais.TrocarCaracteresEspeciais(tcPes.EnderecoCobranca.Complemento.Trim())), String)
+                                                 MetodosGerais.TrocarCaracteresEspeciais(tcPes.EnderecoCobranca.Complemento.Trim())), String)
                     End If
                     'ReferEnd_pend (EnderecoCobranca.Referencia)
                     If tcPes.EnderecoCobranca.Referencia IsNot Nothing Then
                         .PesEnderecoCobranca.ReferEnd_pend = CType(IIf(String.IsNullOrEmpty(tcPes.EnderecoCobranca.Referencia),
                                                  String.Empty,
-                                                 Utils.MetodosGerais.TrocarCaracteresEspeciais(tcPes.EnderecoCobranca.Referencia.Trim())), String)
+                                                 MetodosGerais.TrocarCaracteresEspeciais(tcPes.EnderecoCobranca.Referencia.Trim())), String)
                     End If
 
                     ' The billing address is marked as filled whenever its element is present,
@@ -3398,14 +3398,14 @@ Public Class GerPessoasImpDados
 
                     .PesEnderecoComercial.CodEmp_pend = CType(IIf(String.IsNullOrEmpty(tcPes.PessoaFisica.CodigoEmpresa),
                                                                     String.Empty,
-                                                                    Utils.MetodosGerais.TrocarCaracteresEspeciais(tcPes.PessoaFisica.CodigoEmpresa.Trim())), String)
+                                                                    MetodosGerais.TrocarCaracteresEspeciais(tcPes.PessoaFisica.CodigoEmpresa.Trim())), String)
                 End If
                 'NomeEmp_pend
                 If tcPes.PessoaFisica.NomeEmpresa IsNot Nothing AndAlso Not String.IsNullOrEmpty(tcPes.PessoaFisica.NomeEmpresa) Then
 
                     .PesEnderecoComercial.NomeEmp_pend = CType(IIf(String.IsNullOrEmpty(tcPes.PessoaFisica.NomeEmpresa),
                                                              String.Empty,
-                                                             Utils.MetodosGerais.TrocarCaracteresEspeciais(tcPes.PessoaFisica.NomeEmpresa.Trim())), String)
+                                                             MetodosGerais.TrocarCaracteresEspeciais(tcPes.PessoaFisica.NomeEmpresa.Trim())), String)
 
                     ' The comercial address counts as filled only when a company name came in. A
                     ' company code alone does not trigger its checks or the update of an existing
@@ -3423,7 +3423,7 @@ Public Class GerPessoasImpDados
                     If tcTel.DDD IsNot Nothing Then
                         .DDD_tel = CType(IIf(String.IsNullOrEmpty(tcTel.DDD),
                                                String.Empty,
-                                               Utils.MetodosGerais.TrocarCaracteresEspeciais(tcTel.DDD.Trim())), String)
+                                               MetodosGerais.TrocarCaracteresEspeciais(tcTel.DDD.Trim())), String)
 
                     End If
 
@@ -3431,14 +3431,14 @@ Public Class GerPessoasImpDados
                     If tcTel.Fone IsNot Nothing Then
                         .Fone_tel = CType(IIf(String.IsNullOrEmpty(tcTel.Fone),
                                                String.Empty,
-                                               Utils.MetodosGerais.TrocarCaracteresEspeciais(tcTel.Fone.Trim())), String)
+                                               MetodosGerais.TrocarCaracteresEspeciais(tcTel.Fone.Trim())), String)
                     End If
 
                     'Ram_tel
                     If tcTel.Ramal IsNot Nothing Then
                         .Ram_tel = CType(IIf(String.IsNullOrEmpty(tcTel.Ramal),
                                               String.Empty,
-                                              Utils.MetodosGerais.TrocarCaracteresEspeciais(tcTel.Ramal.Trim())), String)
+                                              MetodosGerais.TrocarCaracteresEspeciais(tcTel.Ramal.Trim())), String)
                     End If
 
                     'Tipo_tel

@@ -895,6 +895,89 @@ Partial Public Class ImportacaoDetalheImovel
 
     End Function
 
+    ''' <summary>
+    ''' Confere se o arquivo traz cada planilha de importação e, em cada uma, as colunas que a planilha exige.
+    ''' </summary>
+    Private Function ValidarEstruturaDoArquivoExcelDeImportacaoDeDetalheImovel(ByVal caminhoArquivo As String) As Boolean
+
+        Using documento As SpreadsheetDocument = SpreadsheetDocument.Open(caminhoArquivo, False)
+            For Each nomePlanilha In DicionarioDePlanilhasDeImportacaoDeDetalheImovel.Keys
+                Dim linhas As List(Of List(Of String)) = RetornarLinhasPlanilha(documento, nomePlanilha)
+                If linhas Is Nothing Then
+                    _inconsistencias.Add("A planilha [" & nomePlanilha & "] não foi encontrada no arquivo de importação.")
+                    Continue For
+                End If
+                Dim cabecalho As List(Of String) = If(linhas.Count > 0, linhas(0), New List(Of String))
+                For Each coluna In DicionarioDePlanilhasDeImportacaoDeDetalheImovel(nomePlanilha).Values
+                    If coluna.ExigeCamponaPlanilha AndAlso Not cabecalho.Any(Function(c) String.Compare(c, coluna.NomeColunaExcel, True) = 0) Then
+                        _inconsistencias.Add("A coluna [" & coluna.NomeColunaExcel & "] não foi encontrada na planilha [" & nomePlanilha & "].")
+                    End If
+                Next
+            Next
+        End Using
+
+        Return _inconsistencias.Count = 0
+
+    End Function
+
+    ''' <summary>
+    ''' Cria a tabela temporária da planilha e grava nela as linhas de dados da planilha (a primeira linha é o cabeçalho).
+    ''' </summary>
+    Private Function ExtrairEPersistirDadosDaPlanilhaExcel(ByVal nomePlanilha As String, ByVal caminhoArquivo As String) As Boolean
+
+        Dim linhas As List(Of List(Of String))
+
+        Using documento As SpreadsheetDocument = SpreadsheetDocument.Open(caminhoArquivo, False)
+            linhas = RetornarLinhasPlanilha(documento, nomePlanilha)
+        End Using
+
+        If linhas Is Nothing OrElse linhas.Count = 0 Then
+            Return False
+        End If
+
+        DAL.UAUADODBUtil.Cnuau.Execute(RetornarScriptCriacaoTabelaTemporaria(nomePlanilha))
+
+        Dim dadosPlan As List(Of String) = linhas.Skip(1).Select(Function(l) String.Join("|", l)).ToList
+        If dadosPlan.Count = 0 Then
+            Return True
+        End If
+
+        Return ValidarEPersistirDadosEmTabelaTemporaria(linhas.Count, dadosPlan, "#" & nomePlanilha.ToUpper, nomePlanilha, linhas(0))
+
+    End Function
+
+    ''' <summary>
+    ''' Linhas da planilha, cada uma com o valor de suas células na ordem das colunas (células ausentes vêm vazias);
+    ''' Nothing quando o arquivo não tem a planilha.
+    ''' </summary>
+    Private Function RetornarLinhasPlanilha(ByVal documento As SpreadsheetDocument, ByVal nomePlanilha As String) As List(Of List(Of String))
+
+        Dim workbookPart As WorkbookPart = documento.WorkbookPart
+        Dim planilha As Sheet = workbookPart.Workbook.Descendants(Of Sheet)().FirstOrDefault(Function(sh) String.Compare(sh.Name, nomePlanilha, True) = 0)
+        If planilha Is Nothing Then
+            Return Nothing
+        End If
+
+        Dim worksheetPart As WorksheetPart = CType(workbookPart.GetPartById(planilha.Id), WorksheetPart)
+        Dim stringTablePart As SharedStringTablePart = workbookPart.SharedStringTablePart
+        Dim linhas As New List(Of List(Of String))
+
+        For Each row As Row In worksheetPart.Worksheet.Descendants(Of Row)()
+            Dim valores As New List(Of String)
+            For Each cell As Cell In row.Elements(Of Cell)()
+                Dim indice As Integer = RetornarIndiceColunaPlanilhaPeloNome(RetornarNomeDaColunaPeloNomeDaCelula(cell.CellReference)).Value
+                Do While valores.Count < indice - 1
+                    valores.Add("")
+                Loop
+                valores.Add(CStr(RetornarValorCelulaPlanilha(cell, stringTablePart)))
+            Next
+            linhas.Add(valores)
+        Next
+
+        Return linhas
+
+    End Function
+
     Private Function RetornarValorCelulaPlanilha(ByVal cell As Cell, ByVal stringTablePart As SharedStringTablePart) As Object
 
         Dim Valor As String = String.Empty

@@ -75,7 +75,7 @@ Namespace UAUControls
                SalvarConfiguracoesUsuario(usuario, EnumUAUControls.UserControls.SelecaoBancoConta, EnumUAUControls.CarregamentoAutomatico.UltimoUtilizado, ultimasUtilizadas)
             End If
          Catch ex As Exception
-            Talledex.UAU.RegistrarLogEventos.GravarLogWindows(ex, "Sistema UAU")
+            Talledex.UAU.Comp.RegistrarLogEventos.GravarLogWindows(ex, "Sistema UAU")
             Throw
          End Try
       End Sub
@@ -87,7 +87,7 @@ Namespace UAUControls
          Try
             SalvarConfiguracoesUsuario(usuario, EnumUAUControls.UserControls.SelecaoBancoConta, EnumUAUControls.CarregamentoAutomatico.Padrao, dadosPadrao)
          Catch ex As Exception
-            Talledex.UAU.RegistrarLogEventos.GravarLogWindows(ex, "Sistema UAU")
+            Talledex.UAU.Comp.RegistrarLogEventos.GravarLogWindows(ex, "Sistema UAU")
             Throw
          End Try
       End Sub
@@ -109,7 +109,7 @@ Namespace UAUControls
             'Carrega a lista e converte para string
             Return ConverteContasEmString(ObtenhaListaConfiguracao(usuario, EnumUAUControls.UserControls.SelecaoBancoConta, EnumUAUControls.CarregamentoAutomatico.UltimoUtilizado))
          Catch exce As Exception
-            Talledex.UAU.RegistrarLogEventos.GravarLogWindows(exce, "Sistema UAU")
+            Talledex.UAU.Comp.RegistrarLogEventos.GravarLogWindows(exce, "Sistema UAU")
             Throw
          End Try
       End Function
@@ -124,7 +124,7 @@ Namespace UAUControls
             'Carrega a lista e converte para string
             Return ConverteContasEmString(ObtenhaListaConfiguracao(usuario, EnumUAUControls.UserControls.SelecaoBancoConta, EnumUAUControls.CarregamentoAutomatico.Padrao))
          Catch exce As Exception
-            Talledex.UAU.RegistrarLogEventos.GravarLogWindows(exce, "Sistema UAU")
+            Talledex.UAU.Comp.RegistrarLogEventos.GravarLogWindows(exce, "Sistema UAU")
             Throw
          End Try
       End Function
@@ -267,8 +267,8 @@ Namespace UAUControls
             ' SQL text are both logged before rethrowing.
             Return dados.LoadSqlRecordset(sbSQL.ToString(), paramValues, UAUADODB.CommandTypeEnum.adCmdText)
          Catch exce As Exception
-            Talledex.UAU.RegistrarLogEventos.GravarLogWindows(exce, "Sistema UAU")
-            Talledex.UAU.RegistrarLogEventos.GravarAtencaoWindows(sbSQL.ToString(), "Sistema UAU")
+            Talledex.UAU.Comp.RegistrarLogEventos.GravarLogWindows(exce, "Sistema UAU")
+            Talledex.UAU.Comp.RegistrarLogEventos.GravarAtencaoWindows(sbSQL.ToString(), "Sistema UAU")
 
             Throw
          End Try
@@ -289,7 +289,7 @@ Namespace UAUControls
             End If
             Return EnumUAUControls.CarregamentoAutomatico.Nenhum
          Catch exce As Exception
-            Talledex.UAU.RegistrarLogEventos.GravarLogWindows(exce, "Sistema UAU")
+            Talledex.UAU.Comp.RegistrarLogEventos.GravarLogWindows(exce, "Sistema UAU")
             Throw
          End Try
       End Function

@@ -259,7 +259,7 @@ Namespace Validacoes
 
         Try
             Using venda As New Repositorio.Vendas
-                If venda.LoadFromSqlRepository(sqlCmd:=BuscarParcelasNormaisSQL) Then
+                If venda.LoadFromSqlRepository(sp:=BuscarParcelasNormaisSQL) Then
                     While Not venda.DefaultView.EOF
 
                         ' Obra was uppercased when added, so comparing with the uppercased column
@@ -324,7 +324,7 @@ Namespace Validacoes
         Try
 
             Using repo As New Repositorio.ParcelasCriadasNaRenegociacao
-                If repo.LoadFromSqlRepository(sqlCmd:=BuscarParcelasCriadasEmManutencaoSQL) Then
+                If repo.LoadFromSqlRepository(sp:=BuscarParcelasCriadasEmManutencaoSQL) Then
 
                     While Not repo.DefaultView.EOF
 
@@ -392,7 +392,7 @@ Namespace Validacoes
 
         Try
             Using vUh As Repositorio.VendaHist = New Repositorio.VendaHist
-                If vUh.LoadFromSqlRepository(sqlCmd:=BuscarDataUltimaManutencaoSQL) Then
+                If vUh.LoadFromSqlRepository(sp:=BuscarDataUltimaManutencaoSQL) Then
 
                     Dim maiorNumeroHistoricoPorVenda As Object = vUh.GetToList(Of VendaHistInfo)().
                                                                  OrderBy(Function(o) o.Empresa_vhist).

@@ -65,6 +65,9 @@ Namespace WebServiceSpcBrasil
         
         <System.Xml.Serialization.XmlIgnoreAttribute()>  _
         Public Property idSpecified() As Boolean
+        
+        <System.Xml.Serialization.XmlAttributeAttribute()>  _
+        Public Property nome() As String
     End Class
     
     <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Xml", "4.7.3056.0"),  _

@@ -28,6 +28,15 @@ namespace Talledex.UAU.ConfigInadimplencia.Helpers
         }
 
         /// <summary>
+        /// The label of the given member, or an empty string when it has none.
+        /// </summary>
+        public static string GetDescricaoStatus(Enum status)
+        {
+            var att = status.GetAttribute<EnumValueAttribute>();
+            return att != null ? att.Descricao : string.Empty;
+        }
+
+        /// <summary>
         /// The label of the member whose code equals status, ignoring case, or an empty string.
         /// </summary>
         public static string GetDescricaoStatusString<TEnum>(string status) where TEnum : struct

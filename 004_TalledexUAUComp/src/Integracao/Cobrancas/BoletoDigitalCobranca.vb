@@ -15,6 +15,8 @@ Namespace Integracao.Cobrancas
         Implements ICobrancaBoletoDigitalService
 
         Private _servicoBoletoDigital As ICobrancaBoletoDigitalService
+        Private _listaBoletos As DTORetornoCobDigital
+        Private _cobrancas As List(Of DTOBoletoDigital)
         ''' <summary>
         ''' This field is shared by every operation. It holds the result of the last registration,
         ''' write-off, write-off query, due-date change, amount change or payment notice, so each of

@@ -9,6 +9,7 @@ Namespace Integracao.Cobrancas
 <ComClass()>
 Partial Public Class BoletoIntermediarioDigitalCobranca
     Private _servicoBoletoIntermediario As ICobrancaBoletoService
+    Private _cobrancas As List(Of DTOBoletoDigital)
     Private _retorno As IResultadoIntermediarioDto
     Private _resultados As IEnumerable(Of IResultadoIntermediarioDto)
     Private _resultadosCobranca As List(Of RespostaCobrancaBoletoDigital)

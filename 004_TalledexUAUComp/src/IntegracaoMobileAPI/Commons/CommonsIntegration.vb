@@ -122,7 +122,7 @@ Public Class CommonsIntegration
     Try
 
       Dim gerAnexos As New GerAnexo
-      Dim listaComentario As Repositorio.ComentarioInfo
+      Dim listaComentario As Repositorio.Comentario
       listaComentario = gerAnexos.ConsultarComentarioPorNumDoc(constante, empresa, tipoComentario)
 
       ' Counts the rows of the query result directly, without building a list.
@@ -136,7 +136,7 @@ Public Class CommonsIntegration
     Try
 
       Dim gerAnexos As New GerAnexo
-      Dim listaComentario As Repositorio.ComentarioInfo
+      Dim listaComentario As Repositorio.Comentario
       listaComentario = gerAnexos.ConsultarComentarioSomenteNumDocEmpresa(constante, empresa, tipoComentario)
 
       Return listaComentario.RowCount

@@ -582,8 +582,8 @@ Namespace IntegracaoMobileAPI.PedidoCompra
             Dim valorConv As Double = 0
             While (Not result1.EOF)
                 If result1("QtdeAprovada_temp").Value > 0 Then
-                    If Not gerConversaoUnid2.Converter(Cod_Conversao:=0, ValorConverter:=result1("QtdeAprovada_temp").Value, ValorConvertido:=valorConv,
-                                                    UnidOrigem:=result1("Unid_temp").Value, UnidDestino:=result.item.UnidItem) Then
+                    If Not gerConversaoUnid2.Converter(bytTipo:=0, decValor:=result1("QtdeAprovada_temp").Value, decValorConv:=valorConv,
+                                                    strUnidade:=result1("Unid_temp").Value, strUnidConv:=result.item.UnidItem) Then
                         valorConv = result1("QtdeAprovada_temp").Value
                     End If
 

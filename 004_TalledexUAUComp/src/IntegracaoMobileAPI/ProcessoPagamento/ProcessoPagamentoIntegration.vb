@@ -474,7 +474,7 @@ Public Class ProcessoPagamentoIntegration
         Dim vAprovado As Boolean = False
         Dim qAprovado As Boolean = False
         Dim item As New DVQUsuarioAprovacao()
-        For Each usuarios In lista
+        For Each usuarios As DVQUsuarioAprovacao In lista
             If usuarios.dvq = "D" Then dAprovado = True
             If usuarios.dvq = "V" Then vAprovado = True
             If usuarios.dvq = "Q" Then qAprovado = True

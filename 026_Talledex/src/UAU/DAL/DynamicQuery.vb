@@ -28,6 +28,11 @@ Namespace UAU.DAL
                 Return Add(JoinedTable, "", JoinType, False)
             End Function
 
+            ''' <summary>JoinType given by its number in enumJoinType.</summary>
+            Public Overloads Function Add(ByVal JoinedTable As String, ByVal JoinType As Integer) As JoinParameter
+                Return Add(JoinedTable, CType(JoinType, JoinParameter.enumJoinType))
+            End Function
+
             ''' <summary>Joins the table of JoinedEntity (its QuerySource), found afterwards by that name.</summary>
             Public Overloads Function Add(ByVal JoinedEntity As BusinessEntity, Optional ByVal JoinType As JoinParameter.enumJoinType = JoinParameter.enumJoinType.InnerJoin) As JoinParameter
                 Return Add(JoinedEntity.QuerySource, JoinType)
@@ -167,6 +172,11 @@ Namespace UAU.DAL
 
         Public Sub AddGroupBy(ByVal columnName As String)
             _groupBy.Add(columnName)
+        End Sub
+
+        ''' <summary>Groups by the column of the table (or join alias) tableName.</summary>
+        Public Sub AddGroupBy(ByVal columnName As String, ByVal tableName As String)
+            _groupBy.Add("[" & tableName & "].[" & columnName & "]")
         End Sub
 
         Public Sub AddOrderBy(ByVal columnName As String, Optional ByVal direction As WhereParameter.Dir = WhereParameter.Dir.ASC)

@@ -1,0 +1,6 @@
+''' <summary>
+''' Program codes checked by GerPermissoes.UsuarioPossuiPermissao.
+''' </summary>
+Public Class OpcoesPermissoes
+    Public Const FLACORDOTRAB As String = "FLACORDOTRAB"
+End Class
