@@ -784,7 +784,7 @@ Public Class DescontoCreditoDevolucao
             ' the outcome of EnviarEmailExterno, which is called directly on the current thread.
             ' Any failure is replaced by the "server inactive" message.
             Dim tarefaEnvio As Task(Of String) = Task.Factory.StartNew(Function() "Enviando email para fornecedor.")
-            oGerMailExterno.EnviarEmailExterno(oMensagemEmail, EmailSmtpServidor.TipoContaEmail.Padrao, usuarioLogado)
+            oGerMailExterno.EnviarEmailExterno(oMensagemEmail, EmailSmtpServidor.TipoContaEmail.PadraoEmail, usuarioLogado)
             Dim retorno As String = Await tarefaEnvio
             Return retorno.ToString
         Catch ex As Exception

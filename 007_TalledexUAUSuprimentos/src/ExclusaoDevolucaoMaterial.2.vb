@@ -75,7 +75,7 @@ Partial Public Class ExclusaoDevolucaoMaterial
 
             End If
 
-            validador = gerPermissoes.UsuarioPossuiPermissao(usuario, empresa, obra, "FIRELPROC", EnumPermissaoUAU.PermiteExcluir)
+            validador = gerPermissoes.UsuarioPossuiPermissao(usuario, empresa, obra, "FIRELPROC", EnumPermissaoUAU.Exclusao)
             If Not validador.TemPermissao Then
                 resultado.Mensagem = validador.MensValidacao
                 resultado.Sucesso = False
@@ -238,7 +238,7 @@ Partial Public Class ExclusaoDevolucaoMaterial
 
         Try
 
-            validador = gerPermissoes.UsuarioPossuiPermissao(usuario, "ALDEVMATERIAL", EnumPermissaoUAU.PermiteExcluir)
+            validador = gerPermissoes.UsuarioPossuiPermissao(usuario, "ALDEVMATERIAL", EnumPermissaoUAU.Exclusao)
             If Not validador.TemPermissao Then
                 resultado.Mensagem = validador.MensValidacao
                 Return resultado
@@ -405,7 +405,7 @@ Partial Public Class ExclusaoDevolucaoMaterial
             ControlaEstoque = False
 
             Using gerPermissoes As New GerPermissoes
-                validador = gerPermissoes.UsuarioPossuiPermissao(usuario, "ALDEVMATERIAL", EnumPermissaoUAU.PermiteExcluir)
+                validador = gerPermissoes.UsuarioPossuiPermissao(usuario, "ALDEVMATERIAL", EnumPermissaoUAU.Exclusao)
                 If Not validador.TemPermissao Then
                     resultado.Mensagem = validador.MensValidacao.ToString()
                     Return resultado

@@ -179,7 +179,7 @@ Partial Public Class GerAcompEntrega
                     ' Gera o vinculo da venda parcial com a nova venda.
                     objGerVP.InserirVinculoVendaProcesso(rsVendasParcial("Empresa_vpv").Value, numeroVenda, rsVendasParcial("ObraVen_vpv").Value, processoAc.novoProcesso.dadosProc.Num_Proc, processoAc.dadosProc.Obra_Proc, processoAc.dadosProc.Empresa_proc)
                     'Gera venda
-                    Dim valorTotalNovaVenda As Double = processoAc.novoProcesso(False)
+                    Dim valorTotalNovaVenda As Double = processoAc.valorTotalParcelas(True)
                     ' The new sale is built from the record just loaded, with only its number and
                     ' value replaced. The original was already altered above, so this must stay
                     ' after that Alter or the original would be written with the new values. The

@@ -387,7 +387,7 @@ Partial Public Class GerAcompEntrega
     Public Function ValidarDataVencimento(empresa As Short, obra As String, usuario As String, dataVencimento As String) As Date
         'Validar data de acordo com a GerConfigEco, campo Vencimento parcela automatica a antecipar (Geração única de parcela)
         Dim resultado As New ResultadoExecucao
-        Dim validacaoPermissao As New Seguranca.ValidadePermissao()
+        Dim validacaoPermissao As New Comp.Seguranca.ValidadePermissao()
         Dim permissoes As New GerPermissoes
         Dim modeloVenda As New GerModeloVenda
         Dim gerTipoVencto As New GerTipoVencimento

@@ -126,8 +126,8 @@ Partial Public Class GerAcompEntrega
                   "* Clique em <Não>, para cancelar edição do preço."
 
             'Já possui tolerância de preço de entrega, então pode alterar o preco. Avisar que ao fazer isso gerada histórico e alterara valores de processo e SIs aprovadas
-            resultado.Tipo = ResultadoExecucao.TipoMensagemResultadoExecucao.Interrogacao
-            ' Sucesso with the Interrogacao type means the price is within tolerance, but the
+            resultado.Tipo = ResultadoExecucao.TipoMensagemResultadoExecucao.Confirmacao
+            ' Sucesso with the Confirmacao type means the price is within tolerance, but the
             ' caller must still ask the user to confirm, because the process value and approved
             ' SIs change.
             resultado.Mensagem = sql
@@ -246,7 +246,7 @@ Partial Public Class GerAcompEntrega
                       "* Clique em <Não>, para cancelar edição da quantidade."
 
             'Já possui tolerância de qtd de entrega, então pode alterar a qtd. Avisar que ao fazer isso alterara valores de processo e SIs aprovadas
-            resultado.Tipo = ResultadoExecucao.TipoMensagemResultadoExecucao.Interrogacao
+            resultado.Tipo = ResultadoExecucao.TipoMensagemResultadoExecucao.Confirmacao
             ' As with the price check, success here still needs the user's confirmation before the
             ' larger delivery is recorded.
             resultado.Mensagem = sql

@@ -351,7 +351,7 @@ Partial Public Class GerAcompEntrega
         If (arquivoXML <> "") And (arquivoXML <> "{}") Then
 
             Dim serializar As Talledex.UAU.Fiscal.NFe.Destinatario.NFDados
-            Dim eventosTalledex As New Eventos.NFTalledexEventos
+            Dim eventosTalledex As New Fiscal.Eventos.NFTalledexEventos
 
             Try
 
@@ -418,7 +418,7 @@ Partial Public Class GerAcompEntrega
         Dim validacoesNotaFiscal As New Validacoes.ValidacoesNotaFiscal
 
         Try
-            pessoas = genPessoas.ConsultarPessoasPorCpfCnpj(NotaFiscalInfo.FornecedorCpf_pes, EnumStatus.ativo)
+            pessoas = genPessoas.ConsultarPessoasPorCpfCnpj(NotaFiscalInfo.FornecedorCpf_pes, EnumStatus.Ativos)
 
             'Validando fornecedor do XML
             If pessoas.RowCount > 1 Then

@@ -373,9 +373,9 @@ Partial Public Class GerAcompEntrega
 			' when tipo is 0 or 1, which look for a Pendente row, and any other tipo looks for
 			' a Confirmado row.
 			If "01" Like "*" & tipo & "*" Then
-				estoqueOr = gerenciadorEstoque.ConsultarEstoquePorInsumo(empresa, obra, processo, insumo, GerEstoque.statusEstoque.Pendente)
+				estoqueOr = gerenciadorEstoque.ConsultarEstoquePorInsumo(empresa, obra, processo, insumo, GerEstoque.statusEstoque.naoAcompanhado)
 			Else
-				estoqueOr = gerenciadorEstoque.ConsultarEstoquePorInsumo(empresa, obra, processo, insumo, GerEstoque.statusEstoque.Confirmado)
+				estoqueOr = gerenciadorEstoque.ConsultarEstoquePorInsumo(empresa, obra, processo, insumo, GerEstoque.statusEstoque.acompanhado)
 			End If
 			If estoqueOr.RowCount > 0 Then
 				Dim estoque = estoqueOr.GetInfoData
@@ -404,9 +404,9 @@ Partial Public Class GerAcompEntrega
 						' tried Pendente and now tries Confirmado, while tipo 3 did the
 						' reverse.
 						If tipo = 1 Then
-							estoqueOr = gerenciadorEstoque.ConsultarEstoquePorInsumo(empresa, obra, processo, insumo, GerEstoque.statusEstoque.Confirmado)
+							estoqueOr = gerenciadorEstoque.ConsultarEstoquePorInsumo(empresa, obra, processo, insumo, GerEstoque.statusEstoque.acompanhado)
 						Else
-							estoqueOr = gerenciadorEstoque.ConsultarEstoquePorInsumo(empresa, obra, processo, insumo, GerEstoque.statusEstoque.Pendente)
+							estoqueOr = gerenciadorEstoque.ConsultarEstoquePorInsumo(empresa, obra, processo, insumo, GerEstoque.statusEstoque.naoAcompanhado)
 						End If
 						If estoqueOr.RowCount > 0 Then
 							Dim gerenciadorNumControl As New GerNumControl

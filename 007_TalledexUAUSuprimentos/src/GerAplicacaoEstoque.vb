@@ -391,7 +391,7 @@ Public Class GerAplicacaoEstoque
             ' Cria uma copia da SiSaída, por meio da Saída - antes da Vbs era uma SqlProcedure
             busSi.CriaSiSaidaMesesSIsItemEstoque(requisicao.CodigoEmpresa, requisicao.CodigoObra, _DadosEstoque)
 
-            Dim prmMes As Object = MetodosGerais.RetornaInicioFimMes(Enumeradores.TipoDataRetorno.Inicio, requisicao.MesAplicacao)
+            Dim prmMes As Object = MetodosGerais.RetornaInicioFimMes(Comp.Enumeradores.TipoDataRetorno.InicioMes, requisicao.MesAplicacao)
 
             If busSaida.VerificarNecessidadeCriarSISaida(requisicao.CodigoEmpresa, requisicao.CodigoObra, prmMes) Then
                 CalcularSiSaida(requisicao.CodigoEmpresa, requisicao.CodigoObra, prmMes)
@@ -727,7 +727,7 @@ Public Class GerAplicacaoEstoque
 
                 VerificarSIsQtdeFechamQtdeItem(empresa, obra, numProcesso, insumo, usuario)
 
-                mesAplicacao = MetodosGerais.RetornaInicioFimMes(Enumeradores.TipoDataRetorno.Inicio, mesAplicacao)
+                mesAplicacao = MetodosGerais.RetornaInicioFimMes(Comp.Enumeradores.TipoDataRetorno.InicioMes, mesAplicacao)
 
                 resultado = antCustoOrigem.VerificaNecessidadeAnteciparCusto(empresa, obra, insumo, descricaoInsumo, numProcesso, mesAplicacao, totalAplicadoItem + qtdeAplicada, usuario, 1, seApontSI, strItem, lngProd, lngContrato, strCompPl, strInsumoPL, AntecipacaoCustoOrigem.TelaManutDataProrrogParcela.DemaisTelas, "")
 
@@ -989,7 +989,7 @@ Public Class GerAplicacaoEstoque
 
         Try
 
-            Dim permissao As New Seguranca.ValidadePermissao
+            Dim permissao As New Comp.Seguranca.ValidadePermissao
             Dim resultado As New ResultadoExecucao With {.Sucesso = True}
             Dim valorConfig As New GerConfiguracoesUAU
             Dim permissoes As New GerPermissoes
@@ -1000,7 +1000,7 @@ Public Class GerAplicacaoEstoque
 #Region "Validações Config Gerais"
 
             '' Acesso do usuário
-            permissao = permissoes.UsuarioPossuiPermissao(usuario, "ALWIZREQ", EnumPermissaoUAU.Incluir)
+            permissao = permissoes.UsuarioPossuiPermissao(usuario, "ALWIZREQ", EnumPermissaoUAU.Inclusao)
             If permissao.TemPermissao = False Then
                 resultado.Sucesso = False
                 resultado.AddMensagem(permissao.MensValidacao)

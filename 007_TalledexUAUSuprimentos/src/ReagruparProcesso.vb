@@ -1035,7 +1035,7 @@ Public Class ReagruparProcesso
             'Aqui não deve ser atualizado o vinculo de acomptarefa.
             GerAnexo.AtualizarVinculos(GerAnexo.TipoAnexo.Processo, "PROCESSO " & novoProcesso & "-" & obra, empresa)
             GerAnexo.AtualizarVinculos(GerAnexo.TipoAnexo.Pendencia, "PROCESSO " & novoProcesso & "-" & obra, empresa)
-            GerAnexo.AtualizarVinculos(GerAnexo.TipoAnexo.Comentário, "PROCESSO " & novoProcesso & "-" & obra, empresa)
+            GerAnexo.AtualizarVinculos(GerAnexo.TipoAnexo.Comentario, "PROCESSO " & novoProcesso & "-" & obra, empresa)
 
             resultado.Sucesso = True
             Return resultado

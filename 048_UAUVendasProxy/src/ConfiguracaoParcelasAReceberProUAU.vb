@@ -426,9 +426,9 @@ Public Class ConfiguracaoParcelasAReceberProUAU
         CrRep.Query.Load("AND")
 
         If CrRep.RowCount = 0 Then
-            Return New StatusProcessamento(StatusExecucao.NaoExecutado, "O cálculo não foi executado recentemente,  nenhuma parcela calculada.")
+            Return New StatusProcessamento(StatusExecucao.NaoIniciado, "O cálculo não foi executado recentemente,  nenhuma parcela calculada.")
         Else
-            Return New StatusProcessamento(StatusExecucao.Executado, "Parcelas calculadas para data :" & Format(CrRep.GetColumn("DataCalc_crc"), "dd/MM/yyyy") & ". Total parcelas calculadas:" & CrRep.GetColumn("totLinhas"))
+            Return New StatusProcessamento(StatusExecucao.Concluido, "Parcelas calculadas para data :" & Format(CrRep.GetColumn("DataCalc_crc"), "dd/MM/yyyy") & ". Total parcelas calculadas:" & CrRep.GetColumn("totLinhas"))
         End If
 
     End Function

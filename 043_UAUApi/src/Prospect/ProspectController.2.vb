@@ -252,7 +252,7 @@ Namespace Prospect
             Dim objBus As Talledex.UAU.Comp.GerLocalAtendimento
             objBus = New Talledex.UAU.Comp.GerLocalAtendimento
             Dim objLocal As New Talledex.UAU.Repositorio.LocalAtendimento
-            objLocal = objBus.ConsultarLocalAtendimento(Talledex.UAU.Comp.GerLocalAtendimento.EnumOrderLocalAtendimento.Codigo, Talledex.UAU.Comp.GerLocalAtendimento.EnumConsultaStatusLocalAtendimento.Todos)
+            objLocal = objBus.ConsultarLocalAtendimento(Talledex.UAU.Comp.GerLocalAtendimento.EnumOrderLocalAtendimento.NumLocal, Talledex.UAU.Comp.GerLocalAtendimento.EnumConsultaStatusLocalAtendimento.Todos)
 
             Return Utilitarios.RetornaDataSetJson(MetodosGerais.RetornaDataSet(objLocal.DefaultView, "LocaisAtendimento"))
          Catch ex As Exception
@@ -478,7 +478,7 @@ Namespace Prospect
       Public Function ProspectPossuiConjuge(request As ProspectPossuiConjugeRequest) As IHttpActionResult
          Try
             Using objBus As New Talledex.UAU.Comp.GerProspect
-               Dim objConjugeProspect As ProspectConjuge = objBus.ConsultarConjugeProspect(request.cod_prospect)
+               Dim objConjugeProspect As Talledex.UAU.Repositorio.Prospect = objBus.ConsultarConjugeProspect(request.cod_prospect)
                If objConjugeProspect.RowCount > 0 Then
                   Return Ok(True)
                Else

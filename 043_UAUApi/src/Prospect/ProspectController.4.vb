@@ -174,7 +174,7 @@ Partial Public Class ProspectController
         Try
             'Chama o metodo de importação da Camada COMP passando em qual tipo foi enviada a informação
             'para na validação seja válida de acordo com seu tipo.
-            resultado = Prospect.ImportarProspects(request.xml, GerProspectImpDados.OrigemChamada.API, usuario)
+            resultado = Prospect.ImportarProspects(request.xml, GerProspectImpDados.OrigemChamada.Internet, usuario)
             Return Me.Ok(Of String)(resultado)
         Catch ex As Exception
             Return ResponseHandler.ServerError(ex, "")

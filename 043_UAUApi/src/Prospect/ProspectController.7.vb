@@ -413,6 +413,37 @@ Namespace Prospect
             End Try
         End Function
 
+        'Método que preenche os dados da tabela de telefones do prospect.
+        Private Function PreencheDadosTelefonesProspect(ByVal prospectTelefones As List(Of Models.Prospect.ProspectTelefone), ByVal numeroProspect As Integer) As Repositorio.ProspectTel
+            Try
+                ' The request validation asks for at least one phone; a Nothing list still gives
+                ' an empty table, as GravarProspect reads its RowCount.
+                Dim telefones As New Repositorio.ProspectTel
+                Dim prospectTelInfo As Repositorio.ProspectTelInfo
+                If Not IsNothing(prospectTelefones) Then
+                    For Each telefone As Models.Prospect.ProspectTelefone In prospectTelefones
+                        prospectTelInfo = New Repositorio.ProspectTelInfo
+                        With prospectTelInfo
+                            .NumProsp_ptl = numeroProspect
+                            .DDD_ptl = telefone.ddd
+                            .Fone_ptl = telefone.telefone
+                            If IsNothing(telefone.complemento) Then
+                                .SetColumnNull(prospectTelInfo.ColumnNames.Ramal_ptl)
+                            Else
+                                .Ramal_ptl = telefone.complemento
+                            End If
+                            .Tipo_ptl = CByte(telefone.tipoTelefone)
+                            .Principal_ptl = CByte(IIf(telefone.principal, 1, 0))
+                        End With
+                        telefones.AddNew(prospectTelInfo)
+                    Next
+                End If
+                Return telefones
+            Catch ex As Exception
+                Throw
+            End Try
+        End Function
+
         'Método que preenche a data e o usuário de cadastro de um prospect já existente.
         Private Function AjustaInformacoesProspectInfo(ByVal prospectInfo As Repositorio.ProspectInfo) As Repositorio.ProspectInfo
             Dim gerProspect As New Comp.GerProspect

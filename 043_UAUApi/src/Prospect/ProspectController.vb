@@ -12,7 +12,7 @@ Namespace Prospect
         <Route("ConsultarDendentesParaProspect")>
         Public Function ConsultarDendentesParaProspect(request As ConsultarDendentesParaProspectRequest) As IHttpActionResult
             Using GerProsp As New GerProspect
-                Dim ds As DataSet = GerProsp.ConsultarDependentesParaProspect(request.cod_prospect).RetornaDataSet("Prospect")
+                Dim ds As DataSet = MetodosGerais.RetornaDataSet(GerProsp.ConsultarDependentesParaProspect(request.cod_prospect).DefaultView, "Prospect")
                 Return ds.RetornaDataSetJson()
             End Using
         End Function
@@ -87,7 +87,7 @@ Namespace Prospect
                 enderecoCob = GerProspect.ConsultarEnderecoProspectPorChave(request.num_ppt, 1)
                 da.Fill(ds, enderecoCob.DefaultView, "EnderecoCobranca")
 
-                If request.tipo_ppt = Repositorio.ProspectInfo.EnumTipo_ppt.Pessoa_Juridica Then
+                If request.tipo_ppt = GerPessoas.EnumTipoPessoa.Juridica Then
                     'endereco comercial
                     Dim enderecoCom As New Repositorio.ProspectEndereco
                     enderecoCom = GerProspect.ConsultarEnderecoProspectPorChave(request.num_ppt, 2)
@@ -113,11 +113,11 @@ Namespace Prospect
                 Dim prosp As New Repositorio.Prospect
 
                 Select Case request.enumopcons_prosp
-                    Case ConsProspect.EnumOpcaoConsProsp.OP_NomeRazaoSocial, ConsProspect.EnumOpcaoConsProsp.OP_CodigoProspect
+                    Case EnumOpcaoConsProsp.NomeProspect, EnumOpcaoConsProsp.CodProspect
                         request.conteudo_filtro = Utilitarios.SubstituirAsteriscoPorPorcento(request.conteudo_filtro)
                 End Select
 
-                ds = GerProspect.ConsultarProspectPorOpcao(request.enumopcons_prosp, request.conteudo_filtro, request.enumopconstodos_prosp, request.codigo_prospect).RetornaDataSet("Prospect")
+                ds = MetodosGerais.RetornaDataSet(GerProspect.ConsultarProspectPorOpcao(request.enumopcons_prosp, request.conteudo_filtro, request.enumopconstodos_prosp, request.codigo_prospect).DefaultView, "Prospect")
 
                 Return ds.RetornaDataSetJson
 
@@ -131,7 +131,7 @@ Namespace Prospect
             Dim GerProspect As New GerProspect
             Dim prosp As New Repositorio.Prospect
             Try
-                Dim ds As DataSet = GerProspect.ConsultarProspectPorResponsavel(request.cod_responsavel).RetornaDataSet("Prospect")
+                Dim ds As DataSet = MetodosGerais.RetornaDataSet(GerProspect.ConsultarProspectPorResponsavel(request.cod_responsavel).DefaultView, "Prospect")
                 Return ds.RetornaDataSetJson
             Catch ex As Exception
                 Return ResponseHandler.ServerError(ex)
@@ -285,7 +285,7 @@ Namespace Prospect
 
                     'IMPLEMENTAR LOG DE AUDITORIA API
                     Using gerLogLgpd = New LogAuditoriaLgpd()
-                        If codPessoa > 0 Then gerLogLgpd.GravarLog(LogAuditoriaLgpdModel.EnumTipoLog.Consulta, (New TipoContexto).CadastroProspectAPI, request.cod_prospect)
+                        If codPessoa > 0 Then gerLogLgpd.GravarLog(Talledex.UAU.Seguranca.LGPD.enTipoAcao.Consulta, (New TipoContexto).CadastroProspectAPI, request.cod_prospect)
                     End Using
                     ' FIM - IMPLEMENTAR LOG DE AUDITORIA API
                     Return Ok(codPessoa)
@@ -298,7 +298,7 @@ Namespace Prospect
         <Route("ConsultarProspectProdutos")>
         Public Function ConsultarProspectProdutos() As IHttpActionResult
             Using GerProspect As New GerProspect
-                Dim ds As DataSet = GerProspect.ConsultarProspectInterresseProduto.RetornaDataSet("PrdSrv")
+                Dim ds As DataSet = MetodosGerais.RetornaDataSet(GerProspect.ConsultarProspectInterresseProduto.DefaultView, "PrdSrv")
                 Return ds.RetornaDataSetJson()
             End Using
         End Function
@@ -306,7 +306,7 @@ Namespace Prospect
         <Route("ConsultarProspectProdutosUf")>
         Public Function ConsultarProspectProdutosUf() As IHttpActionResult
             Using GerProspect As New GerProspect
-                Dim ds As DataSet = GerProspect.ConsultarProspectInteresseProdutoUF.RetornaDataSet("PrdSrv")
+                Dim ds As DataSet = MetodosGerais.RetornaDataSet(GerProspect.ConsultarProspectInteresseProdutoUF.DefaultView, "PrdSrv")
                 Return ds.RetornaDataSetJson()
             End Using
         End Function
@@ -355,7 +355,7 @@ Namespace Prospect
         Public Function DefinirResponsavel(request As DefinirResponsavelRequest) As IHttpActionResult
             Try
                 Dim gerProspect As New GerProspect
-                gerProspect.DefinirResponsavel(request.cod_responsavel, request.num_prosp, UCase(request.usr_cad), True, GerProspect.GerarHistPara.GER_PROSP_CadForm)
+                gerProspect.DefinirResponsavel(request.cod_responsavel, request.num_prosp, UCase(request.usr_cad), True, GerProspect.GerarHistPara.Todos)
                 Return Ok()
             Catch ex As Exception
                 Return ResponseHandler.ServerError(ex)

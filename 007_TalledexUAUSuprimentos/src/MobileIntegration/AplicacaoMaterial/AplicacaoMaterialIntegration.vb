@@ -19,7 +19,7 @@ Namespace MobileIntegration.AplicacaoMaterial
                 Dim resultado = New ResultadoExecucao With {
                     .Sucesso = True
                 }
-                Dim integracao = New Sistema.Suprimentos.GerAplicacaoEstoque
+                Dim integracao = New Suprimentos.GerAplicacaoEstoque
                 Return integracao.GerarAplicacaoMaterial(requisicao, usuario, seApontaSI)
 
             Catch ex As Exception

@@ -61,7 +61,7 @@ Namespace MobileIntegration.RequisicaoDeCompra
                                     ,DiasAprovacao ")
 
                 sql.AppendLine("FROM   (")
-                sql.AppendLine(repReq.MontarConsultaRequisicoesCompraPendentes(empresaObraSel, usuario, departamento, cargo, numeroRequisicao, codFornecedor, tipoStatusContrato, TipoProcessoPainelAprovacao.RequisicaoCompra))
+                sql.AppendLine(repReq.MontarConsultaRequisicoesCompraPendentes(empresaObraSel, usuario, departamento, cargo, numeroRequisicao, codFornecedor, tipoStatusContrato, TipoProcessoPainelAprovacao.Requisicao))
                 sql.AppendLine("       ) AS TabRequisicoes ")
 
                 Return sql.ToString
@@ -97,7 +97,7 @@ Namespace MobileIntegration.RequisicaoDeCompra
 
 
                 If tipoStatusContrato = EnTipoConsultaAprovacao.ConsultaPorUsuario Then
-                    sql = aprov.QueryRequisicoesCompraAprov(repReq.MontarConsultaRequisicoesCompraComAprovUsuario(empresaObrasString, usuario, TipoProcessoPainelAprovacao.RequisicaoCompra))
+                    sql = aprov.QueryRequisicoesCompraAprov(repReq.MontarConsultaRequisicoesCompraComAprovUsuario(empresaObrasString, usuario, TipoProcessoPainelAprovacao.Requisicao))
                     result = repo.ToList(Of RequisicaoCompraDTO)(sql)
                     If numeroRequisicao <> Nothing Then
                         result = result.Where(Function(x) x.NumeroRequisicao = numeroRequisicao).ToList()

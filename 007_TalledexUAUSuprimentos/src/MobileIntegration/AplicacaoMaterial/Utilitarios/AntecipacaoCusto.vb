@@ -531,7 +531,7 @@ Public Class AntecipacaoCusto
                                                                                                        FMesDestino.Item_itsi, FMesDestino.Comp_itsi,
                                                                                                        FMesDestino.Prod_itsi, FMesDestino.Contrato_itsi,
                                                                                                        "*", "", "", "", False, False, False, False,
-                                                                                                       ObrasAplicacao.EnumJoinType.InnerJoin, "",
+                                                                                                       ObrasAplicacao.EnumJoinType.INNER, "",
                                                                                                        False, False, False, False, "", "")
 
                                             FEstoque9.LoadDefaultView(validaDados)
@@ -565,7 +565,7 @@ Public Class AntecipacaoCusto
                                                                                                                FMesDestino.Item_itsi, FMesDestino.Comp_itsi,
                                                                                                                FMesDestino.Prod_itsi, FMesDestino.Contrato_itsi,
                                                                                                                "Preco_cins", "", "", "", False, False, False, False,
-                                                                                                               ObrasAplicacao.EnumJoinType.InnerJoin, "",
+                                                                                                               ObrasAplicacao.EnumJoinType.INNER, "",
                                                                                                                False, False, False, False, "", "")
 
                                                     FEstoque7.LoadDefaultView(validaDados)

@@ -254,7 +254,7 @@ Public Class EstoqueSI
                 _SIsSaidas.AddRange(SIsSaidas)
             End If
 
-            AjustaEstoqueSIAplicar(lngEmp, strObraItem, strItemEst, strUnidade, intCasasDecimais, "")
+            UAUAlmox.AjustaEstoqueSIAplicar(lngEmp, strObraItem, strItemEst, strUnidade, intCasasDecimais, "")
 
         Catch ex As Exception
             Throw ex

@@ -799,7 +799,7 @@ Namespace MobileIntegration.AplicacaoMaterial.Utilitarios
                                                     Return resultado
                                                 End If
 
-                                                strAux = Obras.MobileIntegration.Utilitarios.UAUObras.ConsultarInsumosPL(ENUM_TABINSUMOPL.CompIns, empresa, strObra, insumoPl, strMesDestino,
+                                                strAux = Obras.MobileIntegration.Utilitarios.UAUObras.ConsultarInsumosPL(ENUM_TABINSUMOPL.EnumCompIns, empresa, strObra, insumoPl, strMesDestino,
                                                                                         itemPl, compPl, prodPl, contratoPl, "*", "", "", "",
                                                                                         False, False, False, False, EnumJoinType.INNER, "", False, False, False, False, "", "")
 
@@ -826,7 +826,7 @@ Namespace MobileIntegration.AplicacaoMaterial.Utilitarios
                                                         'Depois achar unitario pl
                                                         precoPL = Dec(qtdeFormatada) / qtdePlanejada
 
-                                                        strAux = Obras.MobileIntegration.Utilitarios.UAUObras.ConsultarInsumosPL(ENUM_TABINSUMOPL.CompIns, empresa, strObra, insumoPl, strMesDestino,
+                                                        strAux = Obras.MobileIntegration.Utilitarios.UAUObras.ConsultarInsumosPL(ENUM_TABINSUMOPL.EnumCompIns, empresa, strObra, insumoPl, strMesDestino,
                                                                                               itemPl, compPl, prodPl, contratoPl,
                                                                                               "Preco_cins", "", "", "",
                                                                                               False, False, False, False, EnumJoinType.INNER, "", False, False, False, False, "", "")

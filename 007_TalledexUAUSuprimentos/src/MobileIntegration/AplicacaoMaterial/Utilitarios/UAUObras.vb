@@ -132,7 +132,7 @@ Namespace MobileIntegration.AplicacaoMaterial.Utilitarios
                 mes = "01/" & Date.Parse(mes).ToString("MM/yyyy")
 
                 'Consulta se o insumo existe nesse mes de planejamento e depois realiza as inclusões
-                strSql = ObrasUtilitarios.ConsultarInsumosPL(ENUM_TABINSUMOPL.CompIns, empresa, obra, insumo, mes, item, servico, produto, contrato, "COUNT(Empresa_cins)", "", "", "", False, False, False, False, EnumJoinType.INNER, "", False, False, False, False, "", "")
+                strSql = ObrasUtilitarios.ConsultarInsumosPL(ENUM_TABINSUMOPL.EnumCompIns, empresa, obra, insumo, mes, item, servico, produto, contrato, "COUNT(Empresa_cins)", "", "", "", False, False, False, False, EnumJoinType.INNER, "", False, False, False, False, "", "")
                 rsConsulta = Si.LoadSqlRecordset(strSql, Nothing, CommandTypeEnum.adCmdStoredProc)
 
                 If rsConsulta(0).Value = 0 Then
@@ -183,7 +183,7 @@ Namespace MobileIntegration.AplicacaoMaterial.Utilitarios
                     ElseIf operacao = 1 Or operacao = 2 Or operacao = 3 Then
                         'Recupera preço do mês anterior
                         strFields = "Preco_cins as Preco_ins"
-                        strSql = ObrasUtilitarios.ConsultarInsumosPL(ENUM_TABINSUMOPL.CompIns, empresa, obra, insumo, "", item, servico, produto, contrato, strFields, "", "", "", False, False, False, False, EnumJoinType.INNER, "", False, False, False, False, "", "")
+                        strSql = ObrasUtilitarios.ConsultarInsumosPL(ENUM_TABINSUMOPL.EnumCompIns, empresa, obra, insumo, "", item, servico, produto, contrato, strFields, "", "", "", False, False, False, False, EnumJoinType.INNER, "", False, False, False, False, "", "")
                         rsInsumos = Si.LoadSqlRecordset(strSql & " AND Mes_cins < " & FormatarDataBD(CDate(mes), False) & " AND coef_Cins > 0 ORDER BY Mes_cins DESC", Nothing, CommandTypeEnum.adCmdStoredProc)
 
                         If rsInsumos.RecordCount = 0 Then
@@ -241,7 +241,7 @@ Namespace MobileIntegration.AplicacaoMaterial.Utilitarios
                     End If
 
                     strSql = " AND (Tipo_ins = 1 OR Tipo_ins = 2) AND Encargo_ins = 0"
-                    strSql = ObrasUtilitarios.ConsultarInsumosPL(ENUM_TABINSUMOPL.CompIns, empresa, obra, insumo, mes, "", "", 0, 0, "DISTINCT *", strSql, "", "", False, False, True, False, EnumJoinType.INNER, "", False, False, False, False, "", "")
+                    strSql = ObrasUtilitarios.ConsultarInsumosPL(ENUM_TABINSUMOPL.EnumCompIns, empresa, obra, insumo, mes, "", "", 0, 0, "DISTINCT *", strSql, "", "", False, False, True, False, EnumJoinType.INNER, "", False, False, False, False, "", "")
                     Dim rsInsumoMes As Recordset = Si.LoadSqlRecordset(strSql, Nothing, CommandTypeEnum.adCmdStoredProc)
 
                     If Not rsCInsOrca Is Nothing Then
@@ -333,7 +333,7 @@ Namespace MobileIntegration.AplicacaoMaterial.Utilitarios
 
                     If Not rsExiste.EOF Then
                         ' Insumo já existe em algum mês de plan. carrega o verdadeiro registro. 
-                        strSql = ObrasUtilitarios.ConsultarInsumosPL(ENUM_TABINSUMOPL.CompIns, intEmpresa, strObra, strInsumo, "", "", "", 0, 0, "*", "", "", "", False, False, False, False, EnumJoinType.INNER, "", False, False, False, False, "", "")
+                        strSql = ObrasUtilitarios.ConsultarInsumosPL(ENUM_TABINSUMOPL.EnumCompIns, intEmpresa, strObra, strInsumo, "", "", "", 0, 0, "*", "", "", "", False, False, False, False, EnumJoinType.INNER, "", False, False, False, False, "", "")
                         rsExiste = Si.LoadSqlRecordset(strSql, Nothing, CommandTypeEnum.adCmdStoredProc)
 
                         If rsExiste.EOF Then
@@ -427,7 +427,7 @@ Namespace MobileIntegration.AplicacaoMaterial.Utilitarios
                 Dim strInsert As String = ""
 
                 'Consulta se o insumo existe no mês
-                strSql = ObrasUtilitarios.ConsultarInsumosPL(ENUM_TABINSUMOPL.InsumoMes, intEmpresa, strObra, strInsumo, strMes, "", "", 0, 0, "COUNT(Empresa_insM)", "", "", "", False, False, False, False, EnumJoinType.INNER, "", False, False, False, False, "", "")
+                strSql = ObrasUtilitarios.ConsultarInsumosPL(ENUM_TABINSUMOPL.EnumInsumoMes, intEmpresa, strObra, strInsumo, strMes, "", "", 0, 0, "COUNT(Empresa_insM)", "", "", "", False, False, False, False, EnumJoinType.INNER, "", False, False, False, False, "", "")
 
                 If Si.LoadSqlRecordset(strSql, Nothing, CommandTypeEnum.adCmdStoredProc)(0).Value = 0 Then
                     'Busca o insumo no cadastro de insumos
@@ -448,7 +448,7 @@ Namespace MobileIntegration.AplicacaoMaterial.Utilitarios
                         End If
 
                         strFields = "Tvenc_insM As Tvenc_ins, Compra_insM As Compra_ins, AntCompra_insM As Antec_ins, Util_insM As Util_ins, NCompra_insM As nCompra_ins, TPagto_insM As TPagto_ins, TCompra_insM As TCompra_ins, NumPgto_insM As NTVenc_ins, Mes_insM as Mes_ins"
-                        strSqlInsumos = ObrasUtilitarios.ConsultarInsumosPL(ENUM_TABINSUMOPL.InsumoMes, intEmpresa, strObra, strInsumo, "", "", "", 0, 0, strFields, "", "", "", False, False, False, False, EnumJoinType.INNER, "", False, False, False, False, "", "")
+                        strSqlInsumos = ObrasUtilitarios.ConsultarInsumosPL(ENUM_TABINSUMOPL.EnumInsumoMes, intEmpresa, strObra, strInsumo, "", "", "", 0, 0, strFields, "", "", "", False, False, False, False, EnumJoinType.INNER, "", False, False, False, False, "", "")
 
                         rsInsumos = Si.LoadSqlRecordset(strSqlInsumos & " AND Mes_insM < " & FormatarDataBD(CDate(strMes), False) & " ORDER BY Mes_insM DESC", Nothing, CommandTypeEnum.adCmdStoredProc)
 
@@ -465,12 +465,12 @@ Namespace MobileIntegration.AplicacaoMaterial.Utilitarios
                             'registro que foi retornado na tabelas InsumoMes.
                             If Not rsInsumos.EOF Then
                                 strFields = "InsumoDesc_IDesc as Insumo_insD, Porc_IDesc as Porc_insD, TVenc_IDesc as TVenc_InsD, DataCad_IDesc as DataCad_InsD, UsrCad_IDesc as UsrCad_InsD"
-                                strSqlInsumos = ObrasUtilitarios.ConsultarInsumosPL(ENUM_TABINSUMOPL.InsumoMesDesc, CInt(Dbl(rsInsumos!Empresa_insm)), CStr(rsInsumos!Obra_insm.Value), CStr(rsInsumos!CodIns_Insm.Value), CStr(rsInsumos!Mes_insm.Value), "", "", 0, 0, strFields, "", "", "", False, False, False, False, EnumJoinType.INNER, "", False, False, False, False, "", "")
+                                strSqlInsumos = ObrasUtilitarios.ConsultarInsumosPL(ENUM_TABINSUMOPL.EnumInsumoMesDesc, CInt(Dbl(rsInsumos!Empresa_insm)), CStr(rsInsumos!Obra_insm.Value), CStr(rsInsumos!CodIns_Insm.Value), CStr(rsInsumos!Mes_insm.Value), "", "", 0, 0, strFields, "", "", "", False, False, False, False, EnumJoinType.INNER, "", False, False, False, False, "", "")
                                 rsEncargos = Si.LoadSqlRecordset(strSqlInsumos, Nothing, CommandTypeEnum.adCmdStoredProc)
                             End If
                         ElseIf bytOperacao = 1 And Not rsInsumos.EOF Then
                             strFields = "InsumoDesc_IDesc as Insumo_insD, Porc_IDesc as Porc_insD, TVenc_IDesc as TVenc_InsD, DataCad_IDesc as DataCad_InsD, UsrCad_IDesc as UsrCad_InsD"
-                            strSqlInsumos = ObrasUtilitarios.ConsultarInsumosPL(ENUM_TABINSUMOPL.InsumoMesDesc, intEmpresa, strObra, strInsumo, rsInsumos!Mes_ins.Value, "", "", 0, 0, strFields, "", "", "", False, False, False, False, EnumJoinType.INNER, "", False, False, False, False, "", "")
+                            strSqlInsumos = ObrasUtilitarios.ConsultarInsumosPL(ENUM_TABINSUMOPL.EnumInsumoMesDesc, intEmpresa, strObra, strInsumo, rsInsumos!Mes_ins.Value, "", "", 0, 0, strFields, "", "", "", False, False, False, False, EnumJoinType.INNER, "", False, False, False, False, "", "")
                             rsEncargos = Si.LoadSqlRecordset(strSqlInsumos, Nothing, CommandTypeEnum.adCmdStoredProc)
                         End If
                     End If

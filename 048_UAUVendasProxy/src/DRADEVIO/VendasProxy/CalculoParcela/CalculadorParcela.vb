@@ -268,17 +268,17 @@ Public Class CalculadorParcela
             Throw
         End Try
 
-        ' Only Processando is polled. The service is queried every 5 seconds until it reports
-        ' Concluiu. Any starting status other than Erro is reported as success.
+        ' Only IniciadoComSucesso is polled. The service is queried every 5 seconds until it reports
+        ' Concluido. Any starting status other than Falha is reported as success.
         Select Case status.statusExecucao
-            Case StatusExecucao.Processando
-                While status.statusExecucao <> StatusExecucao.Concluiu
+            Case StatusExecucao.IniciadoComSucesso
+                While status.statusExecucao <> StatusExecucao.Concluido
                     CalculoEventos.onExecutarAcao(status.DetalheStatus)
                     Thread.Sleep(5000)
                     status = servico.StatusExecucaoContasReceberCalc()
                 End While
                 retorno = ("Concluído com sucesso! " & status.DetalheStatus)
-            Case StatusExecucao.Erro
+            Case StatusExecucao.Falha
                 retorno = status.DetalheStatus
             Case Else
                 retorno = ("Concluído com sucesso! " & status.DetalheStatus)
