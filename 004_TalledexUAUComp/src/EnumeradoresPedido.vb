@@ -18,6 +18,23 @@ Partial Public Class Enumeradores
         Sistema = 0
     End Enum
 
+    ''' <summary>
+    ''' Origem_ReqComp of requisitions made from a sales contract. 0 to 4 are taken (EnumOrigemReq);
+    ''' no file gives these two, so they take the next free numbers.
+    ''' </summary>
+    Enum TipoOrigemRequisicao
+        Contrato_Vendas_Desmembrar = 5
+        Contrato_Vendas_NScomercial = 6
+    End Enum
+
+    ''' <summary>
+    ''' TipoJus_jrfd of a direct-billing justification: 5 the payment ("5 - Pagamento fat. direto"
+    ''' of the standard justifications' Tipo_jp), as a due date outside the allowed range.
+    ''' </summary>
+    Enum TipoEventoCobranca
+        DataVencimentoForaPermitido = 5
+    End Enum
+
     ''' <summary>Estagio_ReqComp: 0 created, not confirmed.</summary>
     Enum EstagioPedido
         estNaoConfirmado = 0

@@ -3,6 +3,9 @@ Imports Talledex.UAU.Repositorio
 <ComClass()>
 Public Class GerAbastecimento
 
+    ' No file gives this program's code; the fleet codes' PT prefix is taken.
+    Private Const PermissoesEspeciaisAbastecimento As String = "PTABASTECIMENTO"
+
     Public Sub New()
         MyBase.New()
     End Sub

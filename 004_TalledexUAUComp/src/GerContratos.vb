@@ -34,6 +34,31 @@ Public Class GerContratos
     End Enum
 
     ''' <summary>
+    ''' Which decimal places ObterCasasDecimaisDoContrato returns: 0 the general configuration, 1
+    ''' the contract's own (CasaDecQtde_Cont, CasaDecPreco_Cont).
+    ''' </summary>
+    Public Enum TipoConfigCasasDecimais
+        Geral = 0
+        Contrato = 1
+    End Enum
+
+    ''' <summary>
+    ''' Decimal places of quantity and price. For Contrato, a column the contract leaves empty (or a
+    ''' contract that is not found) keeps the general value.
+    ''' </summary>
+    Public Function ObterCasasDecimaisDoContrato(ByVal tipoConfig As TipoConfigCasasDecimais, ByVal empresa As Short, ByVal contrato As Integer) As CasaDecimal
+        Dim casaDecimal As CasaDecimal = New GerConfiguracoesUAU().ObterConfiguracaoDeCasasDecimais()
+        If tipoConfig <> TipoConfigCasasDecimais.Contrato Then Return casaDecimal
+
+        Dim objContratos As Contratos = ConsultarContratoPorChave(empresa, contrato)
+        If objContratos.RowCount > 0 Then
+            If Not objContratos.IsColumnNull("CasaDecQtde_Cont") Then casaDecimal.Qtde = objContratos.CasaDecQtde_Cont
+            If Not objContratos.IsColumnNull("CasaDecPreco_Cont") Then casaDecimal.Preco = objContratos.CasaDecPreco_Cont
+        End If
+        Return casaDecimal
+    End Function
+
+    ''' <summary>
     ''' The items of the contract that stand for the given service.
     ''' </summary>
     Public Function ConsultarItensContratoPorServ_Itens(ByVal empresa As Short, ByVal contrato As Integer, ByVal servico As String) As ItensContrato

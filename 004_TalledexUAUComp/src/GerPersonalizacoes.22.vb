@@ -48,11 +48,11 @@ Partial Public Class GerPersonalizacoes
 
 
             For contador = 0 To rsPersonalizacoes.RecordCount - 1
-                ' A row matches a unit by work, product and owner codes. A row with no match in
+                ' A row matches a unit by work, product and personalization numbers. A row with no match in
                 ' listaPer skips the sale-status permission checks.
-                unidade = listaPer.Where(Function(x) x.Cod_obra_unid = rsPersonalizacoes("cod_OBRA")?.Value AndAlso
+                unidade = listaPer.Where(Function(x) x.Obra_unid = rsPersonalizacoes("cod_OBRA")?.Value AndAlso
                                                                x.Prod_unid = rsPersonalizacoes("prod_unid")?.Value AndAlso
-                                                               x.Cod_prop_unid = rsPersonalizacoes("cod_prop")?.Value).FirstOrDefault
+                                                               x.NumPer_unid = rsPersonalizacoes("cod_prop")?.Value).FirstOrDefault
 
                 If Not unidade Is Nothing Then
                     intVendido = unidade.Vendido_unid

@@ -6,6 +6,65 @@
 Public Class GerPlanejamento
 
     ''' <summary>
+    ''' Reads a worksheet of an .xlsx file into a disconnected recordset without the Excel driver
+    ''' (EPPlus). The sheet is nomePlanilha when given, else the indicePlanilha-th, counted from 1.
+    ''' The first linhasIgnoradas used rows are skipped; the next one names the fields, unless
+    ''' semCabecalho, when the fields are F1, F2, ... as the driver names them and that row is data.
+    ''' A header cell that is empty or repeated is named the same way. Every field is text: the
+    ''' cell's value, or with lerComoTexto its displayed text. Rows with no value are left out.
+    ''' campos "*" keeps every column, else a comma list of them; filtro and ordem become the
+    ''' recordset's Filter and Sort.
+    ''' </summary>
+    Public Function CarregarRsExcelSemDriverEx(ByVal caminho As String, Optional ByVal nomePlanilha As String = "", Optional ByVal campos As String = "*",
+                                               Optional ByVal filtro As String = "", Optional ByVal indicePlanilha As Integer = 1, Optional ByVal ordem As String = "",
+                                               Optional ByVal linhasIgnoradas As Integer = 0, Optional ByVal semCabecalho As Boolean = False,
+                                               Optional ByVal lerComoTexto As Boolean = False) As UAUADODB.Recordset
+        Dim tabela As New DataTable
+
+        Using pacote As New OfficeOpenXml.ExcelPackage(New IO.FileInfo(caminho))
+            Dim planilha As OfficeOpenXml.ExcelWorksheet = If(String.IsNullOrEmpty(nomePlanilha), pacote.Workbook.Worksheets(indicePlanilha), pacote.Workbook.Worksheets(nomePlanilha))
+
+            If planilha IsNot Nothing AndAlso planilha.Dimension IsNot Nothing Then
+                Dim linhaInicial As Integer = planilha.Dimension.Start.Row + linhasIgnoradas
+                Dim ultimaColuna As Integer = planilha.Dimension.End.Column
+
+                For coluna As Integer = 1 To ultimaColuna
+                    Dim nome As String = If(semCabecalho, "", planilha.Cells(linhaInicial, coluna).Text.Trim())
+                    If nome = "" OrElse tabela.Columns.Contains(nome) Then nome = "F" & coluna
+                    tabela.Columns.Add(nome, GetType(String))
+                Next
+                If Not semCabecalho Then linhaInicial += 1
+
+                For linha As Integer = linhaInicial To planilha.Dimension.End.Row
+                    Dim registro As DataRow = tabela.NewRow()
+                    Dim temValor As Boolean = False
+                    For coluna As Integer = 1 To ultimaColuna
+                        Dim celula As OfficeOpenXml.ExcelRange = planilha.Cells(linha, coluna)
+                        Dim valor As String = If(lerComoTexto, celula.Text, If(celula.Value Is Nothing, "", celula.Value.ToString()))
+                        If valor <> "" Then
+                            registro(coluna - 1) = valor
+                            temValor = True
+                        End If
+                    Next
+                    If temValor Then tabela.Rows.Add(registro)
+                Next
+            End If
+        End Using
+
+        Dim rs As UAUADODB.Recordset
+        If String.IsNullOrEmpty(campos) OrElse campos.Trim() = "*" Then
+            rs = MetodosGerais.ConverterDataTableToRecordset(tabela)
+        Else
+            rs = MetodosGerais.ConverterDataTableToRecordset(tabela, campos.Split(","c).Select(Function(c) c.Trim()).ToList())
+        End If
+
+        If Not String.IsNullOrEmpty(filtro) Then rs.Filter = filtro
+        If Not String.IsNullOrEmpty(ordem) Then rs.Sort = ordem
+        If rs.RecordCount > 0 Then rs.MoveFirst()
+        Return rs
+    End Function
+
+    ''' <summary>
     ''' The input of the work, or Nothing when the work has no such input. G1G2_ins tells the
     ''' kind of the input.
     ''' </summary>

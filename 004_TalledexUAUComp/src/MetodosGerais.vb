@@ -833,6 +833,13 @@ Public Class MetodosGerais
     End Function
 
     ''' <summary>
+    ''' A 0/1 flag as Boolean: a number other than 0 is True; Nothing, DBNull and empty text are False.
+    ''' </summary>
+    Public Shared Function CBolI(ByVal valor As Object) As Boolean
+        Return Dbl(valor) <> 0
+    End Function
+
+    ''' <summary>
     ''' Retorna o valor double de forma segura
     ''' </summary>
     ''' <param name="vntValor">Qualquer valor</param>

@@ -122,7 +122,7 @@ Public Class AtualizacaoComposicoesEmLote
         Dim busEntGerCw As New SqlClientEntity
         Try
             Using gerPermissoes As New UAU.Comp.GerPermissoes()
-                Dim validacao As Seguranca.ValidadePermissao = gerPermissoes.UsuarioPossuiPermissao(usuario, "ALACORDOUF", EnumPermissaoUAU.LEITURA)
+                Dim validacao As Comp.Seguranca.ValidadePermissao = gerPermissoes.UsuarioPossuiPermissao(usuario, "ALACORDOUF", EnumPermissaoUAU.LEITURA)
                 If Not validacao.TemPermissao Then
                     result.Mensagem = validacao.MensValidacao.ToString()
                     Return result
@@ -270,7 +270,7 @@ Public Class AtualizacaoComposicoesEmLote
 
                 ' The checks are chained, so each field reports only its first failure. The
                 ' existence lookup runs only for a well-formed code.
-                If Not MetodosGerais.CampoValido(mensValidacao, Enumeradores.TipoDoCampo.Texto, 10, False, False, "") Then
+                If Not MetodosGerais.CampoValido(mensValidacao, Comp.Enumeradores.TipoDoCampo.Texto, 10, False, False, "") Then
                     mensDadosInvalidos.AppendLine(String.Format("{0}O campo 'Codigo' deve estar preenchido e no padrão correto. Valor informado '{1}'. Deve ter no máximo 10 caracteres.", prefixo, mensValidacao))
                 ElseIf Not MetodosGerais.ValidarCodigo(mensValidacao, False, "", False).Sucesso Then
                     mensDadosInvalidos.AppendLine(String.Format("{0}O campo 'Codigo' não deve conter espaços e/ou caracteres especiais (*, %, ', ª). Valor informado '{1}'.", prefixo, mensValidacao))
@@ -284,7 +284,7 @@ Public Class AtualizacaoComposicoesEmLote
                     mensValidacao = item.UF
                 End If
 
-                If Not MetodosGerais.CampoValido(mensValidacao, Enumeradores.TipoDoCampo.Texto, 5, False, False, "") Then
+                If Not MetodosGerais.CampoValido(mensValidacao, Comp.Enumeradores.TipoDoCampo.Texto, 5, False, False, "") Then
                     mensDadosInvalidos.AppendLine(String.Format("{0}O campo 'UF' deve estar preenchido e no padrão correto. Valor informado '{1}'. Deve ter no máximo 5 caracteres.", prefixo, mensValidacao))
                 ElseIf Not MetodosGerais.ValidarCodigo(mensValidacao, False, "", True).Sucesso Then
                     mensDadosInvalidos.AppendLine(String.Format("{0}O campo 'UF' não deve conter espaços e/ou caracteres especiais (*, %, ', ª). Valor informado '{1}'.", prefixo, mensValidacao))
@@ -302,7 +302,7 @@ Public Class AtualizacaoComposicoesEmLote
                     mensValidacao = item.EmAcordo
                 End If
 
-                If Not MetodosGerais.CampoValido(mensValidacao, Enumeradores.TipoDoCampo.Texto, 1, False, False, "012") Then
+                If Not MetodosGerais.CampoValido(mensValidacao, Comp.Enumeradores.TipoDoCampo.Texto, 1, False, False, "012") Then
                     mensDadosInvalidos.AppendLine(String.Format("{0}O campo 'Identificar' deve estar preenchido e no padrão correto. Valor informado '{1}'. Deve ter o valor 0 (Não), 1 (Sim) ou 2 (Acordos).", prefixo, mensValidacao))
                 End If
 
@@ -425,7 +425,7 @@ Public Class AtualizacaoComposicoesEmLote
         Dim result As New ResultadoExecucao
         Try
             Using gerPermissoes As New UAU.Comp.GerPermissoes()
-                Dim validacao As Seguranca.ValidadePermissao = gerPermissoes.UsuarioPossuiPermissao(usuario, "ALACORDOUF", EnumPermissaoUAU.GRAVACAO)
+                Dim validacao As Comp.Seguranca.ValidadePermissao = gerPermissoes.UsuarioPossuiPermissao(usuario, "ALACORDOUF", EnumPermissaoUAU.GRAVACAO)
                 If Not validacao.TemPermissao Then
                     result.Mensagem = validacao.MensValidacao.ToString()
                     Return result
@@ -885,7 +885,7 @@ Public Class AtualizacaoComposicoesEmLote
             EventosAcoesValue.onExecutarAcao($"Carregando excel com os dados das composições para atualização")
             'Verificar se o usuário tem permissão de acessar a função do menu "Atualizar em Massa"
             Using gerPermissoes As New UAU.Comp.GerPermissoes()
-                Dim validacao As Seguranca.ValidadePermissao = gerPermissoes.UsuarioPossuiPermissao(usuario, "OBCOMGER", EnumPermissaoUAU.LEITURA)
+                Dim validacao As Comp.Seguranca.ValidadePermissao = gerPermissoes.UsuarioPossuiPermissao(usuario, "OBCOMGER", EnumPermissaoUAU.LEITURA)
                 If Not validacao.TemPermissao Then
                     result.Mensagem = validacao.MensValidacao.ToString()
                     Return result
@@ -946,7 +946,7 @@ Public Class AtualizacaoComposicoesEmLote
 
         Try
             Using gerPermissoes As New UAU.Comp.GerPermissoes()
-                Dim validacao As Seguranca.ValidadePermissao = gerPermissoes.UsuarioPossuiPermissao(info.usuario, "OBCOMGER", EnumPermissaoUAU.GRAVACAO)
+                Dim validacao As Comp.Seguranca.ValidadePermissao = gerPermissoes.UsuarioPossuiPermissao(info.usuario, "OBCOMGER", EnumPermissaoUAU.GRAVACAO)
                 If Not validacao.TemPermissao Then
                     result.Mensagem = validacao.MensValidacao.ToString()
                     Return result
@@ -991,7 +991,7 @@ Public Class AtualizacaoComposicoesEmLote
 
             'Verificar se o usuário tem permissão
             Using gerPermissoes As New UAU.Comp.GerPermissoes
-                Dim validacao As Seguranca.ValidadePermissao = gerPermissoes.UsuarioPossuiPermissao(usuario, "OBCOMGER", EnumPermissaoUAU.GRAVACAO)
+                Dim validacao As Comp.Seguranca.ValidadePermissao = gerPermissoes.UsuarioPossuiPermissao(usuario, "OBCOMGER", EnumPermissaoUAU.GRAVACAO)
                 If Not validacao.TemPermissao Then
                     result.Mensagem = validacao.MensValidacao.ToString()
                     Return result

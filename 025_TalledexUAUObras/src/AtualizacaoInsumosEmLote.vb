@@ -394,7 +394,7 @@ Partial Public Class AtualizacaoInsumosEmLote
             Using ger As New GerPermissoes
                 ' Permission is checked before anything is read or saved. Without it, only the
                 ' message is set on the result.
-                Dim valid As Seguranca.ValidadePermissao = ger.UsuarioPossuiPermissao(usuario, "ALACORDOUF", EnumPermissaoUAU.AlterarCadastros)
+                Dim valid As Comp.Seguranca.ValidadePermissao = ger.UsuarioPossuiPermissao(usuario, "ALACORDOUF", EnumPermissaoUAU.AlterarCadastros)
                 If Not valid.TemPermissao Then
                     resultado.Mensagem = valid.MensValidacao.ToString
                     Return resultado

@@ -225,7 +225,7 @@ Partial Public Class GerContratosCOM
         Dim lstUsuaContrato As List(Of String)
         Dim sbCorpoEmailReprovar As New StringBuilder
         Dim oGerPermissoes As New GerPermissoes
-        Dim oValidacaoAcesso As New Seguranca.ValidadePermissao
+        Dim oValidacaoAcesso As New Comp.Seguranca.ValidadePermissao
         Dim mensagemFalhaNotificacao As String = ""
 
         ' The transaction object is taken from the current thread's manager; the Catch below

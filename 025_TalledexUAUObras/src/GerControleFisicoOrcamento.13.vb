@@ -48,7 +48,7 @@ Partial Public Class GerControleFisicoOrcamento
 
                 For Each insumo In listaInsumosParaValidarLFF
                     insumo.DescricaoObra =
-                        listaObras.Where(Function(x) x.Num_Emp = insumo.Empresa AndAlso x.Cod_obr = insumo.Obra).FirstOrDefault.Descr_obr
+                        listaObras.Where(Function(x) x.Empresa_obr = insumo.Empresa AndAlso x.Cod_obr = insumo.Obra).FirstOrDefault.Descr_obr
                 Next
             End If
 
@@ -139,7 +139,7 @@ Partial Public Class GerControleFisicoOrcamento
         Dim gerInsumos As New Comp.GerInsumosGeral
         Dim listaInsumosDto As List(Of DTOInsumosValidarLFF)
         Dim gerPermissoes As New Comp.GerPermissoes
-        Dim resultPermissao As Comp.ResultadoExecucao
+        Dim resultPermissao As Comp.Seguranca.ValidadePermissao
 
         Try
             result.Sucesso = True

@@ -229,7 +229,7 @@ Partial Public Class GerControleFisicoOrcamento
                 itensCurvaAbcDAL = curvaABCBLL.ConsultarItensCurvaABC(curvaAbcInfo.Num_abc)
                 While Not itensCurvaAbcDAL.DefaultView.eof
                     itensCurvaAbcInfo = itensCurvaAbcDAL.GetInfoData
-                    itensValCurv = From itVal In ListaConsumoItemABC Where itVal.coigo = itensCurvaAbcInfo.CodigoInsumo_iabc()
+                    itensValCurv = From itVal In ListaConsumoItemABC Where itVal.InsumoABC = itensCurvaAbcInfo.CodigoInsumo_iabc()
                     If Not IsNothing(itensValCurv) Then
                         comandosSql.AdicionarComando(MontarUpdateQtdeVinculadaItemAbc(itensCurvaAbcDAL.Num_iabc, If(itensValCurv.Count() > 0, itensValCurv.First().QtdeVinculadaABC, 0)))
                     End If

@@ -26,7 +26,7 @@ Partial Public Class GerControleFisicoOrcamento
             ' Periodo_plm is filtered from the given date itself to the date RetornaInicioFimMes
             ' returns for MaiorData.
             Dim dataInicial = MetodosGerais.FormatarDataBD(mesValorDistribuidoIns, False)
-            Dim dataFinal = MetodosGerais.FormatarDataBD(MetodosGerais.RetornaInicioFimMes(Enumeradores.TipoDataRetorno.MaiorData, mesValorDistribuidoIns), False)
+            Dim dataFinal = MetodosGerais.FormatarDataBD(MetodosGerais.RetornaInicioFimMes(Comp.Enumeradores.TipoDataRetorno.FinalMes, mesValorDistribuidoIns), False)
 
             Dim getData As New GerInsumosGeral
 

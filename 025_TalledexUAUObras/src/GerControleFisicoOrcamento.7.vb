@@ -70,9 +70,9 @@ Partial Public Class GerControleFisicoOrcamento
     ''' <returns></returns>
     <ComVisible(False)> _
     Public Function ConverterQtdeConsumoPorListaItemABC(repCurvaABC As CurvaABC, listaConsumoInsumoControlado As List(Of ConsumoInsumoControlado),
-                                                        Optional qtdeCasaDec As Integer = 0) As Classes.CalculoConsumoInsumo
+                                                        Optional qtdeCasaDec As Integer = 0) As ControleFisicoMod.Classes.CalculoConsumoInsumo
 
-        Dim consumoRecalculado As New Classes.CalculoConsumoInsumo
+        Dim consumoRecalculado As New ControleFisicoMod.Classes.CalculoConsumoInsumo
         Dim result As New ResultadoExecucao
         Dim i = 0
         Dim percentual = 1

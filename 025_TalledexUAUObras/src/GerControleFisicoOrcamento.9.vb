@@ -155,9 +155,9 @@ Partial Public Class GerControleFisicoOrcamento
             ' 0.333 gives 3.33 with qtdeCasaDec 2, but only 3 with the default of 0 places.
             If _listaConvUnid.Count <> 0 Then
                 _listaConvEspec = (From lista In _listaConvUnidEspec
-                                          Where lista.Insumaos_cue = insumo _
-                                            And lista.ChaveUn_Orig = unInsCompra _
-                                            And lista.ChaveUn_dest = unInsABC).ToList
+                                          Where lista.CodIns_cue = insumo _
+                                            And lista.UnidOrigem_cue = unInsCompra _
+                                            And lista.UnidConvertida_cue = unInsABC).ToList
                 If _listaConvEspec.Count <> 0 Then
                     valorRet = FormatNumber((_listaConvEspec.First.Fator_cue * valor), qtdeCasaDec)
                 End If
@@ -170,8 +170,8 @@ Partial Public Class GerControleFisicoOrcamento
             If valorRet = 0 Then
                 If _listaConvUnid.Count <> 0 Then
                     _listaConv = (From lista In _listaConvUnid
-                                          Where lista.Un_orig = unInsCompra _
-                                            And lista.Un_dest = unInsABC).ToList
+                                          Where lista.UnidPL_cu = unInsCompra _
+                                            And lista.UnidConvertida_cu = unInsABC).ToList
                     If _listaConv.Count <> 0 Then
                         valorRet = FormatNumber((_listaConv.First.Fator_cu * valor), qtdeCasaDec)
                     End If
@@ -355,7 +355,7 @@ Partial Public Class GerControleFisicoOrcamento
             ' _listaConsumoEmPedidos must be assigned before this call. The consumption totals are
             ' grouped by unit, so one entry is built per unit row of the insumo. Rows with zero or
             ' negative consumption are dropped, so the list may be empty.
-            For Each _consumo In (From l In _listaConsumoEmPedidos Where l.insumo = insumoCompra.CodInsumoCompra).ToList
+            For Each _consumo In (From l In _listaConsumoEmPedidos Where l.codigoInsumo = insumoCompra.CodInsumoCompra).ToList
 
                 ' TipoControle 0 uses the summed quantity. Any other value uses the summed
                 ' quantity × price total.
@@ -455,7 +455,7 @@ Partial Public Class GerControleFisicoOrcamento
 
             ' _listaConsumoEmContratos must be assigned before this call. As with orders, it
             ' yields one entry per unit row and drops non-positive values.
-            For Each _consumo In (From l In _listaConsumoEmContratos Where l.insumo = insumoCompra.CodInsumoCompra).ToList
+            For Each _consumo In (From l In _listaConsumoEmContratos Where l.codigoInsumo = insumoCompra.CodInsumoCompra).ToList
 
                 If insumoCompra.TipoControle = 0 Then
                     _qtdeConsumo = _consumo.quantidade

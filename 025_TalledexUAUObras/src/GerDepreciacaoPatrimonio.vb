@@ -473,7 +473,7 @@ Public Class GerDepreciacaoPatrimonio
             '  Obtem lista de taxas de depreciação de todos os patrimônios da tabela temporária
             '  e buscando todas as taxas por data de inicio e fim, assim se sabe a taxa a ser usada por periodo
             _EventosAcoesValue.onExecutarAcao("Obtendo lista de taxas de depreciação...")
-            listInsumos = BuscarListaTaxaDepreciacao2(RetornaInicioFimMes(TipoDataRetorno.FimMes, periodoFinal),
+            listInsumos = BuscarListaTaxaDepreciacao2(RetornaInicioFimMes(TipoDataRetorno.FinalMes, periodoFinal),
                                                           tabela)
 
 
@@ -757,7 +757,7 @@ Public Class GerDepreciacaoPatrimonio
                 ultimoDiaDoMes = Microsoft.VisualBasic.Day(insumo.DataMaxDep)
             Else
                 '' Data final da depreciação
-                dataFimDoMes = RetornaInicioFimMes(TipoDataRetorno.FimMes, dataDep)
+                dataFimDoMes = RetornaInicioFimMes(TipoDataRetorno.FinalMes, dataDep)
 
                 ' Virar o último dia para ser contabilizado no 
                 ' último valor de depreciação de um patrimônio no mês
@@ -904,7 +904,7 @@ Public Class GerDepreciacaoPatrimonio
                 valorDepreciadoNoMes = 0
                 '''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''
 
-                If taxaDoInsumo.DataTermino < RetornaInicioFimMes(TipoDataRetorno.FimMes, dataInicial) Then
+                If taxaDoInsumo.DataTermino < RetornaInicioFimMes(TipoDataRetorno.FinalMes, dataInicial) Then
                     qtdeDias = Microsoft.VisualBasic.Day(taxaDoInsumo.DataTermino) - Microsoft.VisualBasic.Day(dataInicial)
                 Else
                     dias = Microsoft.VisualBasic.Day(dataInicial)

@@ -354,7 +354,7 @@ Partial Public Class GerProcessoPagamentoSimplificado
     Private Function RetornarDataPagamentoProcVinculado(empresa As Short, obra As String, dataBase As Date, dataFimContrato As Date, tipoDesconto As Byte, tipoVencimento As String, tipoValidacaoFeriado As Byte, tipoPagamento As Byte, dataEmisaoNF As String, usuario As String) As Date
 
         Dim geraTipoVenc As New GerTipoVencimento
-        Dim validar As New Seguranca.ValidadePermissao
+        Dim validar As New Comp.Seguranca.ValidadePermissao
         Try
 
             Dim tipoVencInfo As TipoVencInfo = geraTipoVenc.ConsultarTipoVencimentoPorChave(tipoVencimento).GetInfoData

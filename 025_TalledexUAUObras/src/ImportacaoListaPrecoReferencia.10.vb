@@ -121,7 +121,7 @@ Partial Public Class ImportacaoListaPrecoReferencia
 
                 'Validar Campo NumeroLista
                 numeroLista = itensForn.Fields("NumeroLista").Value & ""
-                If Not CampoValido(numeroLista, Enumeradores.TipoDoCampo.Numerico, 0, False, False, "") Then
+                If Not CampoValido(numeroLista, Comp.Enumeradores.TipoDoCampo.Numerico, 0, False, False, "") Then
                     sValErros.AppendLine($"{tab}O campo 'NumeroLista' deve estar preenchido e no padrão correto. Deve ser numérico.")
                 Else
                     If Not ValidarCodigo(numeroLista, False, "", True).Sucesso Then
@@ -139,7 +139,7 @@ Partial Public Class ImportacaoListaPrecoReferencia
                 fornecedor = itensForn.Fields("Fornecedor").Value & ""
                 ' An empty supplier passes this check. The lookups below and the tax check then
                 ' run only when a value is present.
-                If Not CampoValido(fornecedor, Enumeradores.TipoDoCampo.Numerico, 0, True, True, "") Then
+                If Not CampoValido(fornecedor, Comp.Enumeradores.TipoDoCampo.Numerico, 0, True, True, "") Then
                     sValErros.AppendLine($"{tab}O campo 'Fornecedor' deve estar preenchido no padrão correto. Deve ser numérico.")
                 Else
                     If Trim(fornecedor) <> String.Empty Then
@@ -182,7 +182,7 @@ Partial Public Class ImportacaoListaPrecoReferencia
 
                 'Validar Campo Item
                 codigoItem = itensForn.Fields("Item").Value & ""
-                If Not CampoValido(codigoItem, Enumeradores.TipoDoCampo.Tamanho, 10, False, False, "") Then
+                If Not CampoValido(codigoItem, Comp.Enumeradores.TipoDoCampo.Tamanho, 10, False, False, "") Then
                     sValErros.AppendLine($"{tab}O campo 'Item' deve estar preenchido e no padrão correto. Deve ter no máximo 10 caracteres.")
                 Else
                     If Not ValidarCodigo(codigoItem, False, "", False).Sucesso Then
@@ -220,7 +220,7 @@ Partial Public Class ImportacaoListaPrecoReferencia
 
                 'Validar Campo Quantidade
                 quantidade = Trim(itensForn.Fields("Quantidade").Value & "")
-                If Not CampoValido(quantidade, Enumeradores.TipoDoCampo.Numerico, 0, True, True, "") Then
+                If Not CampoValido(quantidade, Comp.Enumeradores.TipoDoCampo.Numerico, 0, True, True, "") Then
                     sValErros.AppendLine($"{tab}O campo 'Quantidade' deve estar preenchido e no padrão correto. Deve ser numérico.")
                 Else
                     ' An empty quantity is allowed. CDbl is reached only after the numeric check
@@ -232,7 +232,7 @@ Partial Public Class ImportacaoListaPrecoReferencia
 
                 'Validar Campo Preco
                 preco = Trim(itensForn.Fields("Preco").Value & "")
-                If Not CampoValido(preco, Enumeradores.TipoDoCampo.Numerico, 0, True, True, "") Then
+                If Not CampoValido(preco, Comp.Enumeradores.TipoDoCampo.Numerico, 0, True, True, "") Then
                     sValErros.AppendLine($"{tab}O campo 'Preco' deve estar preenchido no padrão correto. Deve ser numérico.")
                 Else
                     If preco <> "" AndAlso CDbl(preco) < 0 Then
@@ -243,7 +243,7 @@ Partial Public Class ImportacaoListaPrecoReferencia
                 'Validar Campo QtdeMinima
                 validarOK = True
                 qtdeMinima = Trim(itensForn.Fields("QtdeMinima").Value & "")
-                If Not CampoValido(qtdeMinima, Enumeradores.TipoDoCampo.Numerico, 0, True, True, "") Then
+                If Not CampoValido(qtdeMinima, Comp.Enumeradores.TipoDoCampo.Numerico, 0, True, True, "") Then
                     sValErros.AppendLine($"{tab}O campo 'QtdeMinima' deve estar preenchido no padrão correto. Deve ser numérico.")
                     validarOK = False
                 ElseIf qtdeMinima <> "" AndAlso CDbl(qtdeMinima) < 0 Then
@@ -253,7 +253,7 @@ Partial Public Class ImportacaoListaPrecoReferencia
 
                 'Validar Campo Multiplo
                 multiplo = Trim(itensForn.Fields("Multiplo").Value & "")
-                If Not CampoValido(multiplo, Enumeradores.TipoDoCampo.Numerico, 0, True, True, "") Then
+                If Not CampoValido(multiplo, Comp.Enumeradores.TipoDoCampo.Numerico, 0, True, True, "") Then
                     sValErros.AppendLine($"{tab}O campo 'Multiplo' deve estar preenchido no padrão correto. Deve ser numérico.")
                 ElseIf multiplo <> "" AndAlso CDbl(multiplo) < 0 Then
                     sValErros.AppendLine($"{tab}O valor do campo 'Multiplo' não deve ser negativo.")
@@ -262,15 +262,15 @@ Partial Public Class ImportacaoListaPrecoReferencia
                 End If
 
                 'Validar Campo DiasEntrega
-                If Not CampoValido(Trim(itensForn.Fields("DiasEntrega").Value & ""), Enumeradores.TipoDoCampo.Numerico, 0, True, True, "") Then
+                If Not CampoValido(Trim(itensForn.Fields("DiasEntrega").Value & ""), Comp.Enumeradores.TipoDoCampo.Numerico, 0, True, True, "") Then
                     sValErros.AppendLine($"{tab}O campo 'DiasEntrega' deve estar preenchido no padrão correto. Deve ser númerico.")
                 End If
 
-                If Not CampoValido(Trim(itensForn.Fields("TipoFrete").Value & ""), Enumeradores.TipoDoCampo.Tamanho, 1, True, True, "01") Then
+                If Not CampoValido(Trim(itensForn.Fields("TipoFrete").Value & ""), Comp.Enumeradores.TipoDoCampo.Tamanho, 1, True, True, "01") Then
                     sValErros.AppendLine($"{tab}O campo 'TipoFrete' deve estar preenchido e no padrão correto. Deve ter o valor 0 (CIF) ou 1 (FOB).")
                 End If
 
-                If Not CampoValido(Trim(itensForn.Fields("Observacao").Value & ""), Enumeradores.TipoDoCampo.Tamanho, 500, True, True, "") Then
+                If Not CampoValido(Trim(itensForn.Fields("Observacao").Value & ""), Comp.Enumeradores.TipoDoCampo.Tamanho, 500, True, True, "") Then
                     sValErros.AppendLine($"{tab}O campo 'Observacao' deve estar preenchido no padrão correto. Deve ter no máximo 500 caracteres.")
                 End If
 
@@ -370,7 +370,7 @@ Partial Public Class ImportacaoListaPrecoReferencia
 
                 'Validar Campo NumeroLista
                 numeroLista = obrasEx.Fields("NumeroLista").Value & ""
-                If Not CampoValido(numeroLista, Enumeradores.TipoDoCampo.Numerico, 0, False, False, "") Then
+                If Not CampoValido(numeroLista, Comp.Enumeradores.TipoDoCampo.Numerico, 0, False, False, "") Then
                     sValErros.AppendLine($"{tab}O campo 'NumeroLista' deve estar preenchido e no padrão correto. Deve ser numérico.")
                 Else
                     If Not ValidarCodigo(numeroLista, False, "", True).Sucesso Then
@@ -388,7 +388,7 @@ Partial Public Class ImportacaoListaPrecoReferencia
                 empresaValida = True
                 empresa = obrasEx.Fields("Empresa").Value & ""
                 ' Five digits still allow up to 99999, so the range check below is also needed.
-                If Not CampoValido(empresa, Enumeradores.TipoDoCampo.Numerico, 5, False, False, "") Then
+                If Not CampoValido(empresa, Comp.Enumeradores.TipoDoCampo.Numerico, 5, False, False, "") Then
                     sValErros.AppendLine($"{tab}O campo 'Empresa' deve estar preenchido e no padrão correto. Deve ser numérico e tamanho máximo de 5 dígitos.")
                     empresaValida = False
                 Else
@@ -407,7 +407,7 @@ Partial Public Class ImportacaoListaPrecoReferencia
 
                 'Validar Campo Obra
                 codigoObra = obrasEx.Fields("Obra").Value & ""
-                If Not CampoValido(codigoObra, Enumeradores.TipoDoCampo.Tamanho, 5, False, False, "") Then
+                If Not CampoValido(codigoObra, Comp.Enumeradores.TipoDoCampo.Tamanho, 5, False, False, "") Then
                     sValErros.AppendLine($"{tab}O campo 'Obra' deve estar preenchido e no padrão correto. Deve ter no máximo 5 caracteres.")
                 Else
                     ' If the company is invalid, the site is only checked for length, so the

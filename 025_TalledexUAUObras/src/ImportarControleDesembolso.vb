@@ -48,7 +48,7 @@ Public Class ImportarControleDesembolso
     Public Function GerarModeloExcel(caminho As String, nomesTabelas As String, dados As String, comentarios As List(Of String)) As ResultadoExecucao
         Try
             Dim arquivoExcel As New ArquivoExcel
-            Dim planilhas As New List(Of Planilha)
+            Dim planilhas As New List(Of Comp.Utilitarios.Excel.Planilha)
 
             ' Tables are separated by "|" and columns by ",". Table names are taken by position
             ' from nomesTabelas, which therefore needs at least as many "|" entries as dados has.
@@ -222,7 +222,7 @@ Public Class ImportarControleDesembolso
     Private Function ValidarColunaEmpresa(dados As Fields, obras As Repositorio.Obras) As String
         Try
             Dim codEmp = dados("Empresa").Value & ""
-            If Not CampoValido(codEmp, Enumeradores.TipoDoCampo.Numero, 5) Then
+            If Not CampoValido(codEmp, Comp.Enumeradores.TipoDoCampo.Numerico, 5) Then
                 Return "    O código da empresa deve estar preenchido e no padrão correto. Deve ser numérico." & vbCrLf
             ElseIf Not ValidarCodigo(codEmp).Sucesso Then
                 Return "    O código da empresa não deve conter espaços e/ou caracteres especiais (*, %, ', ª)" & vbCrLf
@@ -238,7 +238,7 @@ Public Class ImportarControleDesembolso
     Private Function ValidarColunaObra(dados As Fields, obras As Repositorio.Obras) As String
         Try
             Dim codObra = dados("Obra").Value & ""
-            If Not CampoValido(codObra, Enumeradores.TipoDoCampo.Alfanumerico, 5) Then
+            If Not CampoValido(codObra, Comp.Enumeradores.TipoDoCampo.Texto, 5) Then
                 Return "    O código da obra deve estar preenchido e no padrão correto. Deve ter até 5 caracteres." & vbCrLf
             ElseIf Not ValidarCodigo(codObra).Sucesso Then
                 Return "    O código da obra não deve conter espaços e/ou caracteres especiais (*, %, ', ª)" & vbCrLf
@@ -253,9 +253,9 @@ Public Class ImportarControleDesembolso
 
     Private Function ValidarColunaDatas(dados As Fields) As String
         Try
-            If Not CampoValido(dados("DataInicial").Value & "", Enumeradores.TipoDoCampo.Data) Then
+            If Not CampoValido(dados("DataInicial").Value & "", Comp.Enumeradores.TipoDoCampo.Data) Then
                 Return "    A data inicial deve estar preenchido e no padrão correto. Deve estar no formato mm/aaaa, exemplo 02/2022." & vbCrLf
-            ElseIf Not CampoValido(dados("DataFinal").Value & "", Enumeradores.TipoDoCampo.Data) Then
+            ElseIf Not CampoValido(dados("DataFinal").Value & "", Comp.Enumeradores.TipoDoCampo.Data) Then
                 Return "    A data final deve estar preenchido e no padrão correto. Deve estar no formato mm/aaaa, exemplo 02/2022." & vbCrLf
             ElseIf CDate(dados("DataInicial").Value) > CDate(dados("DataFinal").Value) Then
                 Return "    A data inicial deve ser menor ou igual a data final." & vbCrLf
@@ -270,7 +270,7 @@ Public Class ImportarControleDesembolso
     Private Function ValidarColunaValor(dados As Fields) As String
         Try
             Dim valor = dados("Valor").Value & ""
-            If Not CampoValido(valor, Enumeradores.TipoDoCampo.Numero) Then
+            If Not CampoValido(valor, Comp.Enumeradores.TipoDoCampo.Numerico) Then
                 Return "    O valor deve estar preenchido e no padrão correto. Deve ser numérico." & vbCrLf
             ElseIf CDbl(valor) < 0 Then
                 Return "    O valor não deve ser negativo." & vbCrLf
@@ -306,10 +306,10 @@ Public Class ImportarControleDesembolso
                     Continue While
                 End If
 
-                If Not CampoValido(empresa, Enumeradores.TipoDoCampo.Numero, 5) Then
+                If Not CampoValido(empresa, Comp.Enumeradores.TipoDoCampo.Numerico, 5) Then
                     dados.MoveNext()
                     Continue While
-                ElseIf Not CampoValido(obra, Enumeradores.TipoDoCampo.Alfanumerico, 5) Then
+                ElseIf Not CampoValido(obra, Comp.Enumeradores.TipoDoCampo.Texto, 5) Then
                     dados.MoveNext()
                     Continue While
                 ElseIf Not ValidarCodigo(empresa).Sucesso Then

@@ -27,7 +27,7 @@ Public Class ValidacoesOrcamento
         enExcluir
         enConsultar
     End Enum
-    Private resultadoPermissao As New Seguranca.ValidadePermissao
+    Private resultadoPermissao As New Comp.Seguranca.ValidadePermissao
     Private gerPermissao As New GerPermissoes
     Private infoPlanilhaCronograma As InfoPlanilhaCronograma
     Private gerEmpresa As New GerEmpresas
@@ -338,7 +338,7 @@ Public Class ValidacoesOrcamento
     Function ValidarPermissao(ByVal permissao As EnumPermissaoUAU, programa As String, login As String) As String
         Try
             Dim gerPermissoes As New GerPermissoes
-            Dim ValidadePermissao As New Seguranca.ValidadePermissao
+            Dim ValidadePermissao As New Comp.Seguranca.ValidadePermissao
 
             ValidadePermissao = gerPermissoes.UsuarioPossuiPermissao(login, programa, permissao)
             If Not ValidadePermissao.TemPermissao Then

@@ -12,7 +12,7 @@ Partial Public Class GerValidacoesProcessoPagamento
         Dim lResultPrazo As New ResultadoExecucao
         Dim gerConfig As New GerConfiguracoesUAU
         Dim gerPermissoes As New GerPermissoes
-        Dim confirmaSenha As New Seguranca.ValidadePermissao
+        Dim confirmaSenha As New Comp.Seguranca.ValidadePermissao
         Dim configEmpresa As String = String.Empty
 
         Try

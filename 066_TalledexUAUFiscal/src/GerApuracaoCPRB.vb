@@ -419,7 +419,7 @@ Public Class GerApuracaoCPRB
             ' Style 101 drops the time of day, so invoices issued at any hour of the month's last
             ' day still fall inside BETWEEN. The range starts at dataApuracao itself, so callers
             ' must pass the first day of the month.
-            sql.AppendLine(String.Format("	AND CONVERT(DATETIME, Convert(VARCHAR, DataEmis_nf, 101)) BETWEEN {0} AND {1} ", FormatarDataBD(CDate(dataApuracao), False), FormatarDataBD(RetornaInicioFimMes(Enumeradores.TipoDataRetorno.Fim_Mes, CDate(dataApuracao)), False)))
+            sql.AppendLine(String.Format("	AND CONVERT(DATETIME, Convert(VARCHAR, DataEmis_nf, 101)) BETWEEN {0} AND {1} ", FormatarDataBD(CDate(dataApuracao), False), FormatarDataBD(RetornaInicioFimMes(Enumeradores.TipoDataRetorno.FinalMes, CDate(dataApuracao)), False)))
             ' Sites match on the CEI of the invoice's work when it has one, and otherwise on the
             ' CNPJ of the type-2 address.
             sql.AppendLine(String.Format("	AND ISNULL(Obras.CEI_obr, NotaFiscalEndereco.CNPJ_NfEnd) = '{0}' ", Replace(inscEstabelecimento, "'", "''")))
@@ -658,7 +658,7 @@ Public Class GerApuracaoCPRB
         ljProprietarioUnidade.AppendLine("          WHERE NumVigencia = ( ")
         ljProprietarioUnidade.AppendLine("                            SELECT MIN(NumVigencia) ")
         ljProprietarioUnidade.AppendLine("                            FROM VW_UnidadeProprietarioVigencia AS MinVigencia ")
-        ljProprietarioUnidade.AppendLine(String.Format("                            WHERE MinVigencia.DataVigencia_unp <= {0} ", FormatarDataBD(RetornaInicioFimMes(Enumeradores.TipoDataRetorno.Fim_Mes, CDate(DataApuracao)), False)))
+        ljProprietarioUnidade.AppendLine(String.Format("                            WHERE MinVigencia.DataVigencia_unp <= {0} ", FormatarDataBD(RetornaInicioFimMes(Enumeradores.TipoDataRetorno.FinalMes, CDate(DataApuracao)), False)))
         ljProprietarioUnidade.AppendLine("                              AND MinVigencia.Empresa_unp = PorcProprietario.Empresa_unp ")
         ljProprietarioUnidade.AppendLine("                              AND MinVigencia.Prod_unp = PorcProprietario.Prod_unp ")
         ljProprietarioUnidade.AppendLine("                              AND MinVigencia.NumPer_unp = PorcProprietario.NumPer_unp ")

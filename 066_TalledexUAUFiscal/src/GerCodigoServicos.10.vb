@@ -121,7 +121,7 @@ Partial Public Class GerCodigoServicos
                 Dim objConfigEmp As New ConfigEmpresasInfo
                 ' Settings are matched by exact name, so the list must hold the company's rows
                 ' with the same names used in the Select above.
-                objConfigEmp = listaCfgRet.Find(Function(f) f.Nome_cfg = nomeConfigEmp)
+                objConfigEmp = listaCfgRet.Find(Function(f) f.Configuracao_cfg = nomeConfigEmp)
                 configAMG = "0"
 
                 If Not objConfigEmp Is Nothing Then

@@ -368,7 +368,7 @@ Partial Public Class GerCodigoServicos
                     End If
 
                     '-- Verifica alterações da prefeitura cadastrada na emissão do serviço
-                    If TipoNotaFiscal = TipoNotaFiscais.NotaFiscalServicoEntrada Then
+                    If TipoNotaFiscal = TipoNotaFiscais.Entrada Then
                         ' For incoming service notes, the city record found earlier, by issuer
                         ' and service cities, supplies the ISS rates. The partner must
                         ' withhold ISS for them to apply.

@@ -24,12 +24,12 @@ Friend Class GerFechaFiscalProxy
     ''' it to the type they expect.
     ''' </summary>
     Public Function ConsultarContratoSocial(ByRef empresa As String, ByRef numHistorico As Integer, ByRef mostraAlteracao As Boolean, ByRef mostraHistorico As Boolean, ByRef mostrarContratoEmpresasSocias As Boolean, ByRef usuarioLogado As String) As Object Implements IGerFechaFiscalProxy.ConsultarContratoSocial
-        Dim Contrato As New Comp.GerContratoEspecial
+        Dim Contrato As New GerContratoEspecial
         Return Contrato.ConsultarContratoSocial(empresa, numHistorico, mostraAlteracao, mostraHistorico, mostrarContratoEmpresasSocias, usuarioLogado)
     End Function
 
     Public Sub ExcluirContratoSocial(empresa As Integer, ByRef numHist As Integer, numAlteracaoContratual As Integer?) Implements IGerFechaFiscalProxy.ExcluirContratoSocial
-        Dim Contrato As New Comp.GerContratoEspecial
+        Dim Contrato As New GerContratoEspecial
         Contrato.ExcluirContratoSocial(empresa, numHist, numAlteracaoContratual)
     End Sub
 
@@ -38,7 +38,7 @@ Friend Class GerFechaFiscalProxy
     ''' component's message, whether or not removal is allowed.
     ''' </summary>
     Public Function ValidarSePodeExcluirContratoSocial(empresa As Integer, ByRef numHist As Integer, ByRef numAlteracaoContratual As Integer?, ByRef mensagem As String) As Boolean Implements IGerFechaFiscalProxy.ValidarSePodeExcluirContratoSocial
-        Dim Contrato As New Comp.GerContratoEspecial
+        Dim Contrato As New GerContratoEspecial
         Dim result = Contrato.ValidarSePodeExcluirContratoSocial(empresa, numHist, numAlteracaoContratual)
         mensagem = result.Mensagem
         Return result.Sucesso
@@ -49,14 +49,14 @@ Friend Class GerFechaFiscalProxy
     ''' stale message from an earlier call never survives.
     ''' </summary>
     Public Function ValidarPreenchimentoContratoSocial(ByRef empresa As Integer?, ByRef numhistorico As Integer?, ByRef valortotalcotas As Decimal?, ByRef descricao As String, ByRef qtdesocios As Integer?, ByRef dblPorc As Decimal, ByRef dblValor As Decimal, ByRef dblPorcVot As Decimal, DataRegistro As Date?, NumAlteracaoContratual As Integer?, geraAlteracaoContratual As Boolean, ByRef mensagem As String) As Boolean Implements IGerFechaFiscalProxy.ValidarPreenchimentoContratoSocial
-        Dim Contrato As New Comp.GerContratoEspecial
+        Dim Contrato As New GerContratoEspecial
         Dim result = Contrato.ValidarPreenchimentoContratoSocial(empresa, numhistorico, valortotalcotas, descricao, qtdesocios, dblPorc, dblValor, dblPorcVot, DataRegistro, NumAlteracaoContratual, geraAlteracaoContratual)
         mensagem = result.Mensagem
         Return result.Sucesso
     End Function
 
     Public Function RetornaDataRegistroContratoSocial(empresa As Integer?, numAlteracaoContratual As Integer?) As DateTime Implements IGerFechaFiscalProxy.RetornaDataRegistroContratoSocial
-        Dim Contrato As New Comp.GerContratoEspecial
+        Dim Contrato As New GerContratoEspecial
         Return Contrato.RetornaDataRegistroContratoSocial(empresa, numAlteracaoContratual)
     End Function
 
@@ -66,7 +66,7 @@ Friend Class GerFechaFiscalProxy
     ''' way the column is written as null, not as whatever the Info property holds by default.
     ''' </summary>
     Public Sub GravarContratoSocial(ByRef novoregistro As Boolean, ByRef gerarnovocontrato As Boolean, contratoSocial As Dal.Interfaces.Entity.C.IContratoSocial, ByRef listaSociosPessoa As List(Of Dal.Interfaces.Entity.C.IContratoSocialSocio), listaSociosEmpresa As List(Of Dal.Interfaces.Entity.C.IContratoSocialSocioEmpresa)) Implements IGerFechaFiscalProxy.GravarContratoSocial
-        Dim ContratoEspecial As New Comp.GerContratoEspecial
+        Dim ContratoEspecial As New GerContratoEspecial
 
         ' listaSociosPessoa must not be Nothing, or Select throws ArgumentNullException. An
         ' empty list gives an empty list. ToList makes the conversion run now, so a bad

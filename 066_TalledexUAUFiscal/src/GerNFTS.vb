@@ -74,12 +74,12 @@ Public Class GerNFTS
             ' The declaration is recorded only after the file has been saved.
             If resultado.Sucesso Then
                 Dim DeclaracaoMunicipalID As Integer
-                declaracao = regraDeclaracaoMunicipal.ConsultarDeclaracoesMunicipais(empresa.Codigo_emp, mesAnoReferencia, TipoDeclaracao.NFTS)
+                declaracao = regraDeclaracaoMunicipal.ConsultarDeclaracoesMunicipais(empresa.Codigo_emp, mesAnoReferencia, GerDeclaracoesMunicipais.MunicipioDeclaracao.SaoPaulo)
                 declaracaoInfo.Empresa_dm = empresa.Codigo_emp
                 ' This field receives the reference month string. The current time goes to
                 ' DataCad_dm.
                 declaracaoInfo.DataGeracao_dm = mesAnoReferencia
-                declaracaoInfo.Tipo_dm = TipoDeclaracao.NFTS
+                declaracaoInfo.Tipo_dm = GerDeclaracoesMunicipais.MunicipioDeclaracao.SaoPaulo
                 declaracaoInfo.DataCad_dm = Now
                 declaracaoInfo.UsrCad_dm = usuario
 
@@ -91,7 +91,7 @@ Public Class GerNFTS
                     regraDeclaracaoMunicipal.GravarNotasFiscaisDeclaracoesMunicipais(DeclaracaoMunicipalID, nota, usuario)
                 Else
                     regraDeclaracaoMunicipal.AlterarDeclaracoesMunicipais(declaracaoInfo)
-                    regraDeclaracaoMunicipal.AlterarDeclaracoesMunicipaisNotasFiscais(declaracao.Num_dm, nota, usuario, TipoDeclaracao.NFTS)
+                    regraDeclaracaoMunicipal.AlterarDeclaracoesMunicipaisNotasFiscais(declaracao.Num_dm, nota, usuario, GerDeclaracoesMunicipais.MunicipioDeclaracao.SaoPaulo)
                 End If
             End If
             Return resultado

@@ -45,7 +45,7 @@ Partial Public Class GerNotaFiscal
             cNota.Query.AddResultColumn("Logradouro.SiglaCaixa_logr", "TipoEndereco")
 
             Select Case TipoEndereco
-                Case GerNotaFiscalEntrada.TipoEnderecoEntrada.Pessoa
+                Case GerNotaFiscalEntrada.TipoEnderecoEntrada.Emitente
 
                     ' Each column prefers the street, district and city linked to the stored
                     ' address and falls back to the person's registry address.

@@ -203,7 +203,7 @@ Partial Public Class GerNotaFiscalEntrada
                 ' CLMESMONUMNOTA.
                 resultado = NotaFiscal.ExisteNFCadastradaEntrada(codigoEmpresa, codigoEmpresa, numNFInformado, serieNF, especieNF, codigoPessoa, NFEletronica, tipoNF, 0, True, chaveNF, False, True)
                 If resultado.Sucesso Then
-                    Dim resPermissao As ResultadoValidacao
+                    Dim resPermissao As Comp.Seguranca.ValidadePermissao
 
                     resPermissao = Permissao.UsuarioPossuiPermissao(login, "CLMESMONUMNOTA", Comp.EnumPermissaoUAU.Autorizacao_Aprovacao)
                     If resPermissao.TemPermissao = False Then

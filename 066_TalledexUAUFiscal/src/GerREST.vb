@@ -97,7 +97,7 @@ Public Class GerREST
     Public Function BuscarDocFiscaisEntradaTomador(Empresa_nfe As Integer, mesAno As String, gerarDeclaracao As Boolean) As String
         Dim sb As New StringBuilder()
         Dim dataInicio As String = CStr(MetodosGerais.RetornaInicioFimMes(Enumeradores.TipoDataRetorno.InicioMes, CDate(mesAno)))
-        Dim dataFim As String = CStr(MetodosGerais.RetornaInicioFimMes(Enumeradores.TipoDataRetorno.FimMes, CDate(mesAno)))
+        Dim dataFim As String = CStr(MetodosGerais.RetornaInicioFimMes(Enumeradores.TipoDataRetorno.FinalMes, CDate(mesAno)))
         Dim gerNF As New GerNotaFiscal()
 
         sb.AppendLine("SELECT ")

@@ -173,7 +173,7 @@ Imports System.Text
 
 		Try
 
-			DataReferencia = MetodosGerais.FormatarDataBD(MetodosGerais.RetornaInicioFimMes(Enumeradores.TipoDataRetorno.RetornaFimMes, CDate(DataReferencia)))
+			DataReferencia = MetodosGerais.FormatarDataBD(MetodosGerais.RetornaInicioFimMes(Enumeradores.TipoDataRetorno.FinalMes, CDate(DataReferencia)))
 
 			str.AppendLine("LEFT JOIN (")
 			str.AppendLine("   SELECT Empresa_unid, Obra_unid, Prod_unid, NumPer_unid, (PorcCalcRec / 100) AS PorcCalcReceitaProprietarioUnidade")

@@ -24,7 +24,7 @@ Friend Class LancamentosContabeisProxy
             ' Permission to insert under CLIMPDADOS is checked before importing. When it is
             ' missing, the method returns Sucesso False and DataImportacao set to now, and the
             ' transaction is not touched.
-            If Not permissoes.PossuiPermissao(user, "CLIMPDADOS", EnumPermissaoUAU.Inserir) Then
+            If Not permissoes.PossuiPermissao(user, "CLIMPDADOS", EnumPermissaoUAU.Inclusao) Then
                 resultadoExecucao.Sucesso = False
                 resultadoExecucao.Mensagem = $"O Usuario {user} não tem permissão para incluir lançamento fiscal!"
                 resultadoImportacao.Mensagem = resultadoExecucao.Mensagem

@@ -5,6 +5,16 @@ Imports UAUADODB
 Public Class AcompExecContrato
     Inherits _AcompExecContrato
 
+    ''' <summary>
+    ''' Format for dates written as text into this table's SQL filters, the month-first form the
+    ''' other queries use.
+    ''' </summary>
+    Public ReadOnly Property StringFormat As String
+        Get
+            Return "MM/dd/yyyy HH:mm:ss"
+        End Get
+    End Property
+
 #Region "Métodos de Acesso a Dados"
 
     ''' <summary>

@@ -716,6 +716,16 @@ Public Class UnidadeDetalheInfo
         Return crl
     End Function
 
+    ''' <summary>
+    ''' 1 for a physical unit, 0 for a fraction: TipoUnidMultipropriedade_udt 0 is a physical unit and
+    ''' 1 a fraction ("1 - Fração"); a unit with no multi-ownership type is a physical one.
+    ''' </summary>
+    Public ReadOnly Property IndFisica_udt() As Byte
+        Get
+            Return If(_TipoUnidMultipropriedade_udt.GetValueOrDefault() = 0, CByte(1), CByte(0))
+        End Get
+    End Property
+
 #End Region ''PublicProperties
 
 

@@ -526,7 +526,7 @@ namespace Talledex.UAU.Geral.AppService.Arquivos {
 
         public IArquivosResultado EnviarEmialPorPadrao<T>(T item, int padraoEmail) where T : class, IEnviarEmail {
             result.Sucesso = false;
-            var envio = emailSmtpServidor.InicializarServidor(EmailSmtpServidor.TipoContaEmail.Padrao, string.Empty, padraoEmail);
+            var envio = emailSmtpServidor.InicializarServidor(EmailSmtpServidor.TipoContaEmail.PadraoEmail, string.Empty, padraoEmail);
             // Follows the same rule as EnviarEmail, except the account comes from the numbered
             // pattern instead of the user.
             if (envio.ToString().Equals(false.ToString())) {

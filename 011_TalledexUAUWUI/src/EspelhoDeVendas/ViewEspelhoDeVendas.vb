@@ -75,7 +75,7 @@ Public Class ViewEspelhoDeVendas
         Using GerObra As New GerPersonalizacoes
             ' Prices are taken as of Date.Today, for all contract types, and are limited to the
             ' units of this map.
-            Return GerObra.ConsultarPersonalizacoesComPrecos(Me.usrLogin, Me.Empresa, Me.NumeroProduto, Nothing, Nothing, Nothing, GerPersonalizacoes.EnumTipoContratoUnidade.Todos, Date.Today, Nothing, Nothing, Me.NumeroEspelho, GerPersonalizacoes.EnumFiltroGraficoTipoContrato.PorUnidades)
+            Return GerObra.ConsultarPersonalizacoesComPrecos(Me.usrLogin, Me.Empresa, Me.NumeroProduto, Nothing, Nothing, Nothing, GerPersonalizacoes.EnumTipoContratoUnidade.Todos, Date.Today, Nothing, Nothing, Me.NumeroEspelho, GerPersonalizacoes.EnumFiltroGraficoTipoContrato.SemFiltro)
         End Using
     End Function
     Public Function ConsultaClienteUnid(ByVal Empresa_unid As String, ByVal Obra_unid As String, ByVal Prod_unid As String, ByVal NumPer_unid As String) As String

@@ -98,7 +98,7 @@ Partial Public Class GerRenegociacao
 
                 ' An unset date (the default DateTime that CDate(Nothing) gives) is written as
                 ' NULL. Other dates are written month first.
-                .Append(" DataBaseResiduo_Ven = " & IIf(dtoVenda.DataBaseResiduo = CDate(Nothing), "NULL", "'" & Format(dtoVenda.DataBaseResiduo, "MM/dd/yyyy") & "'") & ",")
+                .Append(" DataBaseResiduo_Ven = " & IIf(dtoVenda.DataBaseResiduo = CDate(Nothing), "NULL", "'" & Strings.Format(dtoVenda.DataBaseResiduo, "MM/dd/yyyy") & "'") & ",")
                 ' This column is the inverse of pro-rata correction: it is 1 only when
                 ' PossuiCorrecaoProRata is 0.
                 .Append(" Adiantamento_Ven = " & IIf(dtoVenda.Parametros.PossuiCorrecaoProRata <> 0, 0, 1) & ",")
@@ -127,14 +127,14 @@ Partial Public Class GerRenegociacao
                 .Append(" AntecipaCorrecao_Ven = " & dtoVenda.Parametros.AnteciparCorrecao & ",")
                 .Append(" CarenciaAtrasoCorrecao_Ven = " & dtoVenda.Parametros.DiasCarenciaCorrecaoPorAtraso & ",")
 
-                .Append(" DataIniContrato_Ven = " & IIf(dtoVenda.Cobranca.DataInicioContrato = CDate(Nothing), "NULL", "'" & Format(dtoVenda.Cobranca.DataInicioContrato, "MM/dd/yyyy") & "'") & ",")
-                .Append(" DataFimContrato_Ven = " & IIf(dtoVenda.Cobranca.DataFimContrato = CDate(Nothing), "NULL", "'" & Format(dtoVenda.Cobranca.DataFimContrato, "MM/dd/yyyy") & "'") & ",")
+                .Append(" DataIniContrato_Ven = " & IIf(dtoVenda.Cobranca.DataInicioContrato = CDate(Nothing), "NULL", "'" & Strings.Format(dtoVenda.Cobranca.DataInicioContrato, "MM/dd/yyyy") & "'") & ",")
+                .Append(" DataFimContrato_Ven = " & IIf(dtoVenda.Cobranca.DataFimContrato = CDate(Nothing), "NULL", "'" & Strings.Format(dtoVenda.Cobranca.DataFimContrato, "MM/dd/yyyy") & "'") & ",")
 
                 'Seguro
                 .Append(" NomeSegIncendio_ven = " & IIf(dtoVenda.NomeSeguroIncendio <> "", "'" & Replace(dtoVenda.NomeSeguroIncendio, "'", "''") & "'", "NULL") & ",")
                 .Append(" ApoliceSegIncendio_ven = " & IIf(dtoVenda.ApoliceSeguroIncendio <> "", "'" & Replace(dtoVenda.ApoliceSeguroIncendio, "'", "''") & "'", "NULL") & ",")
                 .Append(" ValSegIncendio_ven = " & Str(dtoVenda.ValorSeguroIncendio) & ",")
-                .Append(" DataVencSegIncendio_ven = " & IIf(dtoVenda.DataVencimentoSeguroIncendio = CDate(Nothing), "NULL", "'" & Format(dtoVenda.DataVencimentoSeguroIncendio, "MM/dd/yyyy") & "'") & ",")
+                .Append(" DataVencSegIncendio_ven = " & IIf(dtoVenda.DataVencimentoSeguroIncendio = CDate(Nothing), "NULL", "'" & Strings.Format(dtoVenda.DataVencimentoSeguroIncendio, "MM/dd/yyyy") & "'") & ",")
 
                 .Append(" MultaFracionada_ven = " & IIf(dtoVenda.Parametros.CobrarMultaFracionada = 0, 0, 1) & ",")
 

@@ -57,7 +57,7 @@ Public Class Orcamento
     ''' Set by ValidarAlterarServico when the quantity changes, and read by AlterarServicoOrcamento.
     ''' </summary>
     Private possuiEstrutura As Boolean
-    Private resultadoPermissao As New Seguranca.ValidadePermissao
+    Private resultadoPermissao As New Comp.Seguranca.ValidadePermissao
     Private validar As ValidacoesOrcamento
     Private _usuarioLogado As String
     Private _empresa As Integer

@@ -475,7 +475,7 @@ Public Class AcompContratosController
             'acompanhamento, não preciso ser penalizado por tê-lo aprovado.
             Dim usuarioAutenticado As String = AutenticadorHandler.UsuarioAutenticado
             Using oGerAcompExecContrato As New GerAcompExecContrato
-                validaPerm = objGerPerm.UsuarioPossuiPermissao(usuarioAutenticado, GerPermissoes.EnumModulosUAU.OBACCONT, IIf(request.acomp.Cod_aec > 0, Talledex.UAU.Comp.EnumPermissaoUAU.Alterar, Talledex.UAU.Comp.EnumPermissaoUAU.Incluir))
+                validaPerm = objGerPerm.UsuarioPossuiPermissao(usuarioAutenticado, GerPermissoes.EnumModulosUAU.OBACCONT, IIf(request.acomp.Cod_aec > 0, Talledex.UAU.Comp.EnumPermissaoUAU.Alteracao, Talledex.UAU.Comp.EnumPermissaoUAU.Inclusao))
                 If Not validaPerm.TemPermissao Then
                     validadeAcomp.AcompValido = False
                     validadeAcomp.MensValidacao = validaPerm.MensValidacao
@@ -705,7 +705,7 @@ Public Class AcompContratosController
             'acompanhamento, não preciso ser penalizado por tê-lo aprovado.
             Using oGerAcompExecContrato As New GerAcompExecContrato
                 validaPerm = objGerPerm.UsuarioPossuiPermissao(usuarioAutenticado, GerPermissoes.EnumModulosUAU.OBACCONT,
-                                                               IIf(CType(acompanhamentos.ListaAcomp(0), Talledex.UAU.Comp.AcompContrato.Acompanhamento).Cod_aec > 0, Talledex.UAU.Comp.EnumPermissaoUAU.Alterar, Talledex.UAU.Comp.EnumPermissaoUAU.Incluir))
+                                                               IIf(CType(acompanhamentos.ListaAcomp(0), Talledex.UAU.Comp.AcompContrato.Acompanhamento).Cod_aec > 0, Talledex.UAU.Comp.EnumPermissaoUAU.Alteracao, Talledex.UAU.Comp.EnumPermissaoUAU.Inclusao))
                 If Not validaPerm.TemPermissao Then
                     validadeAcomp.AcompValido = False
                     validadeAcomp.MensValidacao = validaPerm.MensValidacao

@@ -133,7 +133,7 @@ Namespace AcompanhamentoContratoVenda
 
             Try
                 'carregar permissões 
-                Dim ValPermissao As Talledex.UAU.Comp.Seguranca.ValidadePermissao = objGerPermissoes.UsuarioPossuiPermissao(usuarioAutenticado, "OBMEDICAOVENDA", Talledex.UAU.Comp.EnumPermissaoUAU.Visualizar)
+                Dim ValPermissao As Talledex.UAU.Comp.Seguranca.ValidadePermissao = objGerPermissoes.UsuarioPossuiPermissao(usuarioAutenticado, "OBMEDICAOVENDA", Talledex.UAU.Comp.EnumPermissaoUAU.Consulta)
                 If Not ValPermissao.TemPermissao Then
                     Return ResponseHandler.NaoAutorizado(ValPermissao.MensValidacao, "")
                 End If
@@ -155,7 +155,7 @@ Namespace AcompanhamentoContratoVenda
                 Dim jaGravouProduto As Boolean
                 If request.NumAcompanhamento Is Nothing Then
                     'permissão para inserir acompanhamento de contrato venda
-                    ValPermissao = objGerPermissoes.UsuarioPossuiPermissao(usuarioAutenticado, "OBACOMPVENDA", Talledex.UAU.Comp.EnumPermissaoUAU.Visualizar)
+                    ValPermissao = objGerPermissoes.UsuarioPossuiPermissao(usuarioAutenticado, "OBACOMPVENDA", Talledex.UAU.Comp.EnumPermissaoUAU.Consulta)
                     If Not ValPermissao.TemPermissao Then
                         tmgr.RollbackTransaction()
                         Return ResponseHandler.NaoAutorizado(ValPermissao.MensValidacao, "")
@@ -203,7 +203,7 @@ Namespace AcompanhamentoContratoVenda
                 Else 'Update
 
                     'permissão para atualizar acompanhamento de contrato venda
-                    ValPermissao = objGerPermissoes.UsuarioPossuiPermissao(usuarioAutenticado, "OBACOMPVENDA", Talledex.UAU.Comp.EnumPermissaoUAU.Editar)
+                    ValPermissao = objGerPermissoes.UsuarioPossuiPermissao(usuarioAutenticado, "OBACOMPVENDA", Talledex.UAU.Comp.EnumPermissaoUAU.Alteracao)
                     If Not ValPermissao.TemPermissao Then
                         tmgr.RollbackTransaction()
                         Return ResponseHandler.NaoAutorizado(ValPermissao.MensValidacao, "")

@@ -314,11 +314,11 @@ Namespace AcompanhamentosServicos
             Try
                 resultadoMaterial = RetornarAplicacaoMaterial(request.aplicacaoMaterial, request.quantidade, aplicacaoMaterialDic)
                 Dim acompServico As New AcompanhamentoServico(request.empresa, request.obra, request.contrato_servico, request.item_contrato, request.servico, request.data_inicio, request.data_fim, request.mes_pl, request.quantidade, request.porcentagem_acomp, request.observacoes, request.etapa, If(request.cod_estrutura, ""), If(request.sequencia, ""), AutenticadorHandler.UsuarioAutenticado().ToUpper(), 0, request.orcamento, request.itemOrcamento, 0, aplicacaoMaterialDic, False, 0, 0)
-                resultado = acompServico.ValidarPermissao("OBACCONT", EnumPermissaoUAU.Incluir, AutenticadorHandler.UsuarioAutenticado().ToUpper())
+                resultado = acompServico.ValidarPermissao("OBACCONT", EnumPermissaoUAU.Inclusao, AutenticadorHandler.UsuarioAutenticado().ToUpper())
                 If Not resultado.Sucesso Then
                     Return ResponseHandler.NaoAutorizado(resultado.Mensagem, "")
                 End If
-                resultado = acompServico.ValidarPermissao("OBACSERV", EnumPermissaoUAU.Incluir, AutenticadorHandler.UsuarioAutenticado().ToUpper())
+                resultado = acompServico.ValidarPermissao("OBACSERV", EnumPermissaoUAU.Inclusao, AutenticadorHandler.UsuarioAutenticado().ToUpper())
                 If Not resultado.Sucesso Then
                     Return ResponseHandler.NaoAutorizado(resultado.Mensagem, "")
                 End If
@@ -351,11 +351,11 @@ Namespace AcompanhamentosServicos
             Try
                 resultadoMaterial = RetornarAplicacaoMaterial(request.aplicacaoMaterial, request.quantidade, aplicacaoMaterialDic)
                 Dim acompServico As New AcompanhamentoServico(request.empresa, request.obra, request.contrato_servico, request.item_contrato, request.servico, request.data_inicio, request.data_fim, request.mes_pl, request.quantidade, request.porcentagem_acomp, request.observacoes, request.etapa, request.cod_estrutura, request.sequencia, AutenticadorHandler.UsuarioAutenticado().ToUpper(), 0, request.orcamento, request.itemOrcamento, CInt(request.cod_acomp), aplicacaoMaterialDic, False, 0, 0)
-                resultado = acompServico.ValidarPermissao("OBACCONT", EnumPermissaoUAU.Alterar, AutenticadorHandler.UsuarioAutenticado().ToUpper())
+                resultado = acompServico.ValidarPermissao("OBACCONT", EnumPermissaoUAU.Alteracao, AutenticadorHandler.UsuarioAutenticado().ToUpper())
                 If Not resultado.Sucesso Then
                     Return ResponseHandler.NaoAutorizado(resultado.Mensagem, "")
                 End If
-                resultado = acompServico.ValidarPermissao("OBACSERV", EnumPermissaoUAU.Alterar, AutenticadorHandler.UsuarioAutenticado().ToUpper())
+                resultado = acompServico.ValidarPermissao("OBACSERV", EnumPermissaoUAU.Alteracao, AutenticadorHandler.UsuarioAutenticado().ToUpper())
                 If Not resultado.Sucesso Then
                     Return ResponseHandler.NaoAutorizado(resultado.Mensagem, "")
                 End If
@@ -383,11 +383,11 @@ Namespace AcompanhamentosServicos
             Dim transacao As TransactionMgr = TransactionMgr.ThreadTransactionMgr()
             Try
                 Dim acompServico As New AcompanhamentoServico(request.empresa, request.contrato_servico, request.item_contrato, request.servico, request.quantidade, request.sequencia, request.codigo_estrutura, AutenticadorHandler.UsuarioAutenticado().ToUpper(), request.codAec, "", Nothing, Nothing, DateTime.MinValue)
-                resultado = acompServico.ValidarPermissao("OBACCONT", EnumPermissaoUAU.Excluir, AutenticadorHandler.UsuarioAutenticado().ToUpper())
+                resultado = acompServico.ValidarPermissao("OBACCONT", EnumPermissaoUAU.Exclusao, AutenticadorHandler.UsuarioAutenticado().ToUpper())
                 If Not resultado.Sucesso Then
                     Return ResponseHandler.NaoAutorizado(resultado.Mensagem, "")
                 End If
-                resultado = acompServico.ValidarPermissao("OBACSERV", EnumPermissaoUAU.Excluir, AutenticadorHandler.UsuarioAutenticado().ToUpper())
+                resultado = acompServico.ValidarPermissao("OBACSERV", EnumPermissaoUAU.Exclusao, AutenticadorHandler.UsuarioAutenticado().ToUpper())
                 If Not resultado.Sucesso Then
                     Return ResponseHandler.NaoAutorizado(resultado.Mensagem, "")
                 End If
@@ -602,7 +602,7 @@ Namespace AcompanhamentosServicos
                 acompExec.Usuario_aec = request.usuario.ToUpper()
                 listaAcompanhamentos.AdicionarAcompanhamento(acompExec)
                 Using gerenciadorAcomp As New GerAcompExecContrato()
-                    If Not gerenciadorPermissoes.UsuarioPossuiPermissao(AutenticadorHandler.UsuarioAutenticado().ToUpper(), "OBACCONT", If(listaAcompanhamentos.ListaAcomp(0).Cod_aec > 0, EnumPermissaoUAU.Alterar, EnumPermissaoUAU.Incluir)).TemPermissao Then
+                    If Not gerenciadorPermissoes.UsuarioPossuiPermissao(AutenticadorHandler.UsuarioAutenticado().ToUpper(), "OBACCONT", If(listaAcompanhamentos.ListaAcomp(0).Cod_aec > 0, EnumPermissaoUAU.Alteracao, EnumPermissaoUAU.Inclusao)).TemPermissao Then
                         Return BadRequest(validade.MensValidacao)
                     End If
                     If gerenciadorContratos.BloquearLancamentosEmContratosComPrazosVencidos(CShort(request.empresa), listaAcompanhamentos.ListaAcomp(0).Contrato_aec).Sucesso Then
@@ -752,15 +752,15 @@ Namespace AcompanhamentosServicos
             Dim aplicacaoMaterialDic As New Dictionary(Of Integer, Double)()
             Dim transacao As TransactionMgr = TransactionMgr.ThreadTransactionMgr()
             Try
-                resultado = acompServico.ValidarPermissao("OBACCONT", EnumPermissaoUAU.Incluir, AutenticadorHandler.UsuarioAutenticado().ToUpper())
+                resultado = acompServico.ValidarPermissao("OBACCONT", EnumPermissaoUAU.Inclusao, AutenticadorHandler.UsuarioAutenticado().ToUpper())
                 If Not resultado.Sucesso Then
                     Return ResponseHandler.NaoAutorizado(resultado.Mensagem, "")
                 End If
-                resultado = acompServico.ValidarPermissao("OBACSERV", EnumPermissaoUAU.Incluir, AutenticadorHandler.UsuarioAutenticado().ToUpper())
+                resultado = acompServico.ValidarPermissao("OBACSERV", EnumPermissaoUAU.Inclusao, AutenticadorHandler.UsuarioAutenticado().ToUpper())
                 If Not resultado.Sucesso Then
                     Return ResponseHandler.NaoAutorizado(resultado.Mensagem, "")
                 End If
-                resultado = acompServico.ValidarPermissao("OBACCONT", EnumPermissaoUAU.Aprovar, AutenticadorHandler.UsuarioAutenticado().ToUpper())
+                resultado = acompServico.ValidarPermissao("OBACCONT", EnumPermissaoUAU.Autorizacao_Aprovacao, AutenticadorHandler.UsuarioAutenticado().ToUpper())
                 If Not resultado.Sucesso Then
                     Return ResponseHandler.NaoAutorizado(resultado.Mensagem, "")
                 End If
@@ -814,11 +814,11 @@ Namespace AcompanhamentosServicos
             Dim mesPl As Date = Date.MinValue
             Dim transacao As TransactionMgr = TransactionMgr.ThreadTransactionMgr()
             Try
-                resultado = acompServico.ValidarPermissao("OBACCONT", EnumPermissaoUAU.Excluir, AutenticadorHandler.UsuarioAutenticado().ToUpper())
+                resultado = acompServico.ValidarPermissao("OBACCONT", EnumPermissaoUAU.Exclusao, AutenticadorHandler.UsuarioAutenticado().ToUpper())
                 If Not resultado.Sucesso Then
                     Return ResponseHandler.NaoAutorizado(resultado.Mensagem, "")
                 End If
-                resultado = acompServico.ValidarPermissao("OBACSERV", EnumPermissaoUAU.Excluir, AutenticadorHandler.UsuarioAutenticado().ToUpper())
+                resultado = acompServico.ValidarPermissao("OBACSERV", EnumPermissaoUAU.Exclusao, AutenticadorHandler.UsuarioAutenticado().ToUpper())
                 If Not resultado.Sucesso Then
                     Return ResponseHandler.NaoAutorizado(resultado.Mensagem, "")
                 End If

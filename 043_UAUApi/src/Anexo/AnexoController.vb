@@ -100,7 +100,7 @@ Namespace Anexo
             Dim ocovinc As New OcorrenciaVinculo
 
             Try
-                Return Utilitarios.RetornaDataSetJson(MetodosGerais.RetornaDataSet(ger.ConsultarOcorrenciaVinculoPorRestricao(request.enumoco_restricao, request.chave, request.empresa).DefaultView, ocovinc.TableName))
+                Return Utilitarios.RetornaDataSetJson(MetodosGerais.RetornaDataSet(ger.ConsultarOcorrenciaVinculoPorRestricao(request.enumoco_restricao, request.chave, request.empresa).DefaultView, ocovinc.QuerySource))
             Catch ex As Exception
                 Return ResponseHandler.ServerError(ex, "")
             End Try
@@ -128,7 +128,7 @@ Namespace Anexo
             Dim dt As DataTable
 
             Try
-                dt = MetodosGerais.RetornaDataSet(ger.ConsultarOcorrenciaVinculoPorRestricao(request.enumoco_restricao, request.chave, request.empresa).DefaultView, ocovinc.TableName).Tables(0)
+                dt = MetodosGerais.RetornaDataSet(ger.ConsultarOcorrenciaVinculoPorRestricao(request.enumoco_restricao, request.chave, request.empresa).DefaultView, ocovinc.QuerySource).Tables(0)
 
                 Dim mensagemSA As New StringBuilder
                 If dt.Rows.Count > 0 Then

@@ -81,7 +81,7 @@ Namespace CorEquipamento
         <Route("ConsultarInfoDadosPorChave")>
         Public Function ConsultarInfoDadosPorChave(ByVal request As Models.CorEquipamento.ConsultarInfoDadosPorChaveRequest) As IHttpActionResult
             Try
-                Dim info_dados As UAU.Repositorio.CorEquipamentoInfo
+                Dim info_dados As Talledex.UAU.Repositorio.CorEquipamentoInfo
                 Dim objCorEquipamento As Talledex.UAU.Comp.GerCorEquipamento = New Talledex.UAU.Comp.GerCorEquipamento()
 
                 info_dados = objCorEquipamento.ConsultarDadosPorChave(request.codigo).GetInfoData

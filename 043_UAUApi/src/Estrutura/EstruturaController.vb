@@ -27,7 +27,7 @@ Namespace Estrutura
             Dim validadePermissao As New ValidadePermissao
             Dim auth As New GerPermissoes
             Try
-                validadePermissao = auth.UsuarioPossuiPermissao(chaveUsuario, "GECODGER", EnumPermissaoUAU.Inserir)
+                validadePermissao = auth.UsuarioPossuiPermissao(chaveUsuario, "GECODGER", EnumPermissaoUAU.Inclusao)
                 If Not validadePermissao.TemPermissao Then
                     Return ResponseHandler.NaoAutorizado(validadePermissao.MensValidacao)
                 End If
@@ -54,7 +54,7 @@ Namespace Estrutura
             Dim validadePermissao As New ValidadePermissao
             Dim auth As New GerPermissoes
             Try
-                validadePermissao = auth.UsuarioPossuiPermissao(chaveUsuario, "GECODGER", EnumPermissaoUAU.Excluir)
+                validadePermissao = auth.UsuarioPossuiPermissao(chaveUsuario, "GECODGER", EnumPermissaoUAU.Exclusao)
                 If Not validadePermissao.TemPermissao Then
                     Return ResponseHandler.NaoAutorizado(validadePermissao.MensValidacao)
                 End If

@@ -32,7 +32,7 @@ Public Class FolhaController
                 Return ResponseHandler.BadRequest("Lista está vazia.")
             End If
             Using GerPermissoes = New Talledex.UAU.Comp.GerPermissoes()
-                validadePermissao = GerPermissoes.UsuarioPossuiPermissao(usuario, "FLFICHAREG", EnumPermissaoUAU.Incluir)
+                validadePermissao = GerPermissoes.UsuarioPossuiPermissao(usuario, "FLFICHAREG", EnumPermissaoUAU.Inclusao)
                 If Not validadePermissao.TemPermissao Then
                     Return ResponseHandler.NaoAutorizado(validadePermissao.MensValidacao)
                 End If
@@ -100,7 +100,7 @@ Public Class FolhaController
                 Return ResponseHandler.BadRequest("Lista está vazia.")
             End If
             Using GerPermissoes = New Talledex.UAU.Comp.GerPermissoes()
-                validadePermissao = GerPermissoes.UsuarioPossuiPermissao(usuario, "FLALOCACAOMAODEOBRA", EnumPermissaoUAU.Incluir)
+                validadePermissao = GerPermissoes.UsuarioPossuiPermissao(usuario, "FLALOCACAOMAODEOBRA", EnumPermissaoUAU.Inclusao)
                 If Not validadePermissao.TemPermissao Then
                     Return ResponseHandler.NaoAutorizado(validadePermissao.MensValidacao)
                 End If

@@ -131,7 +131,7 @@ Namespace InsumosGeral
         ''' one unit is present. Missing unidadePadrao or unidadeAtiva flags are set to 0 on the
         ''' caller's items before they are added.
         ''' </summary>
-        Private Sub AddUnidadesInsumo(unidadesInsumo As List(Of UnidadeInsumo), modelo As InsumosGeralModelo)
+        Private Sub AddUnidadesInsumo(unidadesInsumo As List(Of Models.InsumosGeral.UnidadeInsumo), modelo As InsumosGeralModelo)
             Try
                 If Not IsNothing(unidadesInsumo) Then
                     If unidadesInsumo.Count <> 0 Then
@@ -204,7 +204,7 @@ Namespace InsumosGeral
                 ' one-item list with unidadePadrao 1 and unidadeAtiva 0. If the client also sends
                 ' unidadesInsumo, even an empty one, unidade is ignored.
                 If Not IsNothing(request.unidade) And IsNothing(request.unidadesInsumo) Then
-                    request.unidadesInsumo = {New UnidadeInsumo() With {.unidade = request.unidade, .unidadeAtiva = 0, .unidadePadrao = 1}}.ToList
+                    request.unidadesInsumo = {New Models.InsumosGeral.UnidadeInsumo() With {.unidade = request.unidade, .unidadeAtiva = 0, .unidadePadrao = 1}}.ToList
                 End If
 
                 AddUnidadesInsumo(request.unidadesInsumo, _InsumosGeralModelo)
@@ -249,8 +249,8 @@ Namespace InsumosGeral
                 ' Integer.Parse throws on a Nothing or non-numeric filter. The catch below turns
                 ' that into a server error, not a bad request. The converted integer is not
                 ' checked against the enum's defined members.
-                Dim itemManutencao As FiltroPorItemManutencao = Integer.Parse(request.item_manutencao)
-                Dim patrimonio As FiltroPorPatrimonio = Integer.Parse(request.patrimonio)
+                Dim itemManutencao As Talledex.UAU.Comp.FiltroPorItemManutencao = Integer.Parse(request.item_manutencao)
+                Dim patrimonio As Talledex.UAU.Comp.FiltroPorPatrimonio = Integer.Parse(request.patrimonio)
 
                 ' Returns the whole DataSet, all tables, as JSON.
                 Return Utilitarios.RetornaDataSetJson(_GerInsumosGeral.ConsultarInsumosGeral(request.codigo_insumo, request.descricao_insumo, request.codigosub_grupo, itemManutencao, patrimonio).GetDataSet)

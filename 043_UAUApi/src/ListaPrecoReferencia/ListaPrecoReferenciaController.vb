@@ -324,7 +324,7 @@ Namespace ListaPrecoReferencia
                 End If
 
                 If Not String.IsNullOrEmpty(request.CPFCNPJ) Then
-                    repositorioPessoa = complGerPessoas.ConsultarPessoasPorCpfCnpj(request.CPFCNPJ, EnumStatus.Ativo)
+                    repositorioPessoa = complGerPessoas.ConsultarPessoasPorCpfCnpj(request.CPFCNPJ, EnumStatus.Ativos)
                     If repositorioPessoa.RowCount = 0 Then
                         Resultado.Mensagem = $"O CNPJ {request.CPFCNPJ} não está cadastrado no sistema ou está inativo."
                     Else
@@ -463,7 +463,7 @@ Namespace ListaPrecoReferencia
                     Return ResponseHandler.BadRequest(resultadoValidacao.Mensagem, "")
                 End If
 
-                Dim resultado = compPermissoes.UsuarioPossuiPermissao(login, "ALLISTAPRECOREF", EnumPermissaoUAU.ALTERAR)
+                Dim resultado = compPermissoes.UsuarioPossuiPermissao(login, "ALLISTAPRECOREF", EnumPermissaoUAU.Alteracao)
 
                 If (Not resultado.TemPermissao) Then
                     Return ResponseHandler.NaoAutorizado(resultado.MensValidacao, "")
@@ -492,7 +492,7 @@ Namespace ListaPrecoReferencia
                     Return ResponseHandler.BadRequest(resultadoValidacao.Mensagem, "")
                 End If
 
-                Dim resultado = compPermissoes.UsuarioPossuiPermissao(login, "ALLISTAPRECOREF", EnumPermissaoUAU.INCLUIR)
+                Dim resultado = compPermissoes.UsuarioPossuiPermissao(login, "ALLISTAPRECOREF", EnumPermissaoUAU.Inclusao)
 
                 If (Not resultado.TemPermissao) Then
                     Return ResponseHandler.NaoAutorizado(resultado.MensValidacao, "")

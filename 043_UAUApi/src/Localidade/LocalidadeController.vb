@@ -54,7 +54,7 @@ Namespace Localidade
 
                 ' Reuses the city lookup with only the active/inactive filter from
                 ' request.enumat_inat. The output table is labelled "Nacionalidades".
-                resultado = gerLocal.ConsultarCidades(Utilitarios.ConvertModelOrInfo(Of EnumAtInatCidade)(request.enumat_inat, Nothing))
+                resultado = gerLocal.ConsultarCidades(Utilitarios.ConvertModelOrInfo(Of GerLocalidade.EnumAtInatCidade)(request.enumat_inat, Nothing))
 
                 Return Utilitarios.RetornaDataSetJson(Talledex.UAU.Comp.MetodosGerais.RetornaDataSet(resultado.DefaultView, "Nacionalidades"))
             Catch ex As Exception
@@ -151,7 +151,7 @@ Namespace Localidade
         Public Function ConsultarUfImovel(request As ConsultarUfImovelRequest) As IHttpActionResult
             Try
                 Dim gerLocal As New Talledex.UAU.Comp.GerLocalidade
-                Dim resultado As CadastroUF
+                Dim resultado As Cidades
 
                 resultado = gerLocal.ConsultarCadastroUFImovel(request.tipo_imovel)
 
@@ -165,7 +165,7 @@ Namespace Localidade
         Public Function ConsultarCidadesUfImovel(request As ConsultarCidadesUfImovelRequest) As IHttpActionResult
             Try
                 Dim gerLocal As New Talledex.UAU.Comp.GerLocalidade
-                Dim resultado As CadastroUF
+                Dim resultado As Cidades
 
                 resultado = gerLocal.ConsultarCidadesUFImovel(request.estado, request.tipo_imovel)
 
@@ -179,7 +179,7 @@ Namespace Localidade
         Public Function ConsultarBairroUfImovel(request As ConsultarBairroUfImovelRequest) As IHttpActionResult
             Try
                 Dim gerLocal As New Talledex.UAU.Comp.GerLocalidade
-                Dim resultado As CadastroUF
+                Dim resultado As Bairro
 
                 resultado = gerLocal.ConsultarBairroUFImovel(request.num_cid, request.tipo_imovel)
 

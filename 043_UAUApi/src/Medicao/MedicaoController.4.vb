@@ -25,13 +25,13 @@ Namespace Medicao
                 ' deletion.
                 If tipoPerm = 0 Then      'inclusão
                     desc = "inclusão"
-                    permissao = EnumPermissaoUAU.Incluir
+                    permissao = EnumPermissaoUAU.Inclusao
                 ElseIf tipoPerm = 1 Then  'alteração
                     desc = "alteração"
-                    permissao = EnumPermissaoUAU.Alterar
+                    permissao = EnumPermissaoUAU.Alteracao
                 Else                      'exclusão
                     desc = "exclusão"
-                    permissao = EnumPermissaoUAU.Excluir
+                    permissao = EnumPermissaoUAU.Exclusao
                 End If
 
                 If Not gerPermissoes.UsuarioPossuiPermissao(usuario, codEmpresa, codObra, "OBMEDCONT", permissao).TemPermissao Then

@@ -243,7 +243,7 @@ Namespace Medicao
 
                 ' Delete permission on OBMEDCONT is checked before any transaction opens, so a
                 ' denied request changes nothing.
-                regSeg = regSegCOM.UsuarioPossuiPermissao(varUserTmp, "OBMEDCONT", Comp.EnumPermissaoUAU.Excluir)
+                regSeg = regSegCOM.UsuarioPossuiPermissao(varUserTmp, "OBMEDCONT", Comp.EnumPermissaoUAU.Exclusao)
                 If Not regSeg.TemPermissao Then
                     Return ResponseHandler.NaoAutorizado(regSeg.MensValidacao)
                 End If
@@ -300,7 +300,7 @@ Namespace Medicao
             Try
                 ' Creating a measurement needs insert permission on OBMEDCONT, checked before
                 ' validation and before any transaction.
-                regSeg = regSegCOM.UsuarioPossuiPermissao(varUserTmp, "OBMEDCONT", Comp.EnumPermissaoUAU.Incluir)
+                regSeg = regSegCOM.UsuarioPossuiPermissao(varUserTmp, "OBMEDCONT", Comp.EnumPermissaoUAU.Inclusao)
                 If Not regSeg.TemPermissao Then
                     Return ResponseHandler.NaoAutorizado(regSeg.MensValidacao)
                 End If

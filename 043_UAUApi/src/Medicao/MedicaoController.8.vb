@@ -82,7 +82,7 @@ Namespace Medicao
                 End If
 
                 'Validação das permissões do usuário para o recurso utilizado
-                validacaoDePermissao = gerenciadorPermissoes.UsuarioPossuiPermissao(Usuario, "OBMEDCONT", EnumPermissaoUAU.Imprimir)
+                validacaoDePermissao = gerenciadorPermissoes.UsuarioPossuiPermissao(Usuario, "OBMEDCONT", EnumPermissaoUAU.Emissao)
 
                 ' Printing rights on OBMEDCONT are required; a refusal returns the validator's own
                 ' message.

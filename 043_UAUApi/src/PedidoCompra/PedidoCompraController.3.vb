@@ -283,7 +283,7 @@ Partial Public Class PedidoCompraController
     <Route("CriarListaTransfCustoPedido")>
     Public Function CriarListaTransfCustoPedido(request As CriarListaTransfCustoPedidoRequest) As IHttpActionResult
         Try
-            Dim transfCustoSiPedido As UAU.Obras.SiPendente.TransfCustoSiPedido = RealizarTransferenciaCustoPedido(request)
+            Dim transfCustoSiPedido As Talledex.UAU.Obras.SiPendente.TransfCustoSiPedido = RealizarTransferenciaCustoPedido(request)
 
             Return Ok(transfCustoSiPedido)
         Catch ex As Exception
@@ -291,7 +291,7 @@ Partial Public Class PedidoCompraController
         End Try
     End Function
 
-    Public Function RealizarTransferenciaCustoPedido(request As CriarListaTransfCustoPedidoRequest) As UAU.Obras.SiPendente.TransfCustoSiPedido
+    Public Function RealizarTransferenciaCustoPedido(request As CriarListaTransfCustoPedidoRequest) As Talledex.UAU.Obras.SiPendente.TransfCustoSiPedido
         Dim gerPedidos As New Talledex.UAU.Comp.GerPedidos
         Dim listaItemPedSIInfo As New List(Of Talledex.UAU.Repositorio.ItemPedSIInfo)
         Dim resultadoExecucao As New Comp.ResultadoExecucao

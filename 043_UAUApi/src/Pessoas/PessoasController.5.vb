@@ -35,7 +35,7 @@ Namespace Pessoas
             Finally
                 Using _logLgpd As New Talledex.UAU.Comp.LogAuditoriaLgpd
                     If request.codigo_pessoa > 0 Then
-                        _logLgpd.GravarLog(Talledex.UAU.Comp.TipoAcao.Insercao,
+                        _logLgpd.GravarLog(Talledex.UAU.Comp.LogAuditoriaLgpd.TipoAcao.Inclusao,
                         New Talledex.UAU.Comp.TipoContexto().CadastroPessoaAPI, request.codigo_pessoa)
                     End If
                 End Using

@@ -258,7 +258,7 @@ Namespace Pessoas
                     ' Only positive codes are logged. A request whose code is 0 or below leaves no
                     ' audit entry, even though the query above still ran with it.
                     If request.codigo_pessoa > 0 Then
-                        logAuditoria.GravarLog(TipoLog.Consulta, New TipoContexto().CadastroPessoaAPI, request.codigo_pessoa)
+                        logAuditoria.GravarLog(Talledex.UAU.Seguranca.LGPD.enTipoAcao.Consulta, New TipoContexto().CadastroPessoaAPI, request.codigo_pessoa)
                     End If
 
                 End Using
@@ -313,7 +313,7 @@ Namespace Pessoas
             Finally
                 Using logAuditoria As New LogAuditoriaLgpd()
                     If request.codigo_pessoa > 0 Then
-                        logAuditoria.GravarLog(TipoLog.Consulta, New TipoContexto().CadastroPessoaAPI, request.codigo_pessoa)
+                        logAuditoria.GravarLog(Talledex.UAU.Seguranca.LGPD.enTipoAcao.Consulta, New TipoContexto().CadastroPessoaAPI, request.codigo_pessoa)
                     End If
 
                 End Using
@@ -362,7 +362,7 @@ Namespace Pessoas
             Finally
                 Using logAuditoria As New LogAuditoriaLgpd()
                     If request.codigoPessoa > 0 Then
-                        logAuditoria.GravarLog(TipoLog.Consulta, New TipoContexto().CadastroPessoaAPI, request.codigoPessoa)
+                        logAuditoria.GravarLog(Talledex.UAU.Seguranca.LGPD.enTipoAcao.Consulta, New TipoContexto().CadastroPessoaAPI, request.codigoPessoa)
                     End If
 
                 End Using
@@ -410,7 +410,7 @@ Namespace Pessoas
             Finally
                 Using logAuditoria As New LogAuditoriaLgpd()
                     If request.codigoPessoa > 0 Then
-                        logAuditoria.GravarLog(TipoLog.Consulta, New TipoContexto().CadastroPessoaAPI, request.codigoPessoa)
+                        logAuditoria.GravarLog(Talledex.UAU.Seguranca.LGPD.enTipoAcao.Consulta, New TipoContexto().CadastroPessoaAPI, request.codigoPessoa)
                     End If
 
                 End Using

@@ -43,7 +43,7 @@ Namespace Pessoas
             Try
                 usuario = AutenticadorHandler.UsuarioAutenticado()
 
-                If Not gerPermissao.PossuiPermissao(usuario, "GEBCOPES", Comp.EnumPermissaoUAU.Incluir) Then
+                If Not gerPermissao.PossuiPermissao(usuario, "GEBCOPES", Comp.EnumPermissaoUAU.Inclusao) Then
                     Return ResponseHandler.NaoAutorizado("O usuário logado não possui permissão para inclusão no programa GEBCOPES ", "")
                 Else
 
@@ -135,7 +135,7 @@ Namespace Pessoas
 
                 usuario = AutenticadorHandler.UsuarioAutenticado()
 
-                If Not gerPermissao.PossuiPermissao(usuario, "GEBCOPES", Comp.EnumPermissaoUAU.Consultar) Then
+                If Not gerPermissao.PossuiPermissao(usuario, "GEBCOPES", Comp.EnumPermissaoUAU.Consulta) Then
 
                     Return ResponseHandler.NaoAutorizado("O usuário logado não possui permissão para consulta no programa GEBCOPES.", "")
 
@@ -237,7 +237,7 @@ Namespace Pessoas
 
                 usuario = AutenticadorHandler.UsuarioAutenticado()
 
-                If Not gerPermissao.PossuiPermissao(usuario, "GECCOR", Comp.EnumPermissaoUAU.Excluir) Then
+                If Not gerPermissao.PossuiPermissao(usuario, "GECCOR", Comp.EnumPermissaoUAU.Exclusao) Then
                     Return ResponseHandler.NaoAutorizado("O usuário logado não possui permissão para exclusão no programa GECCOR ", "")
                 Else
                     If IsNothing(request) Then

@@ -102,8 +102,8 @@ Namespace Pessoas
 
                 ' Both permissions are read once. Which one is needed depends on whether each
                 ' submitted phone already exists.
-                Dim permissaoAlterar As Boolean = perm.PossuiPermissao(nomeUsuario, "GETELPES", Comp.EnumPermissaoUAU.permissaoAlterar)
-                Dim permissaoIncluir As Boolean = perm.PossuiPermissao(nomeUsuario, "GETELPES", Comp.EnumPermissaoUAU.permissaoIncluir)
+                Dim permissaoAlterar As Boolean = perm.PossuiPermissao(nomeUsuario, "GETELPES", Comp.EnumPermissaoUAU.Alteracao)
+                Dim permissaoIncluir As Boolean = perm.PossuiPermissao(nomeUsuario, "GETELPES", Comp.EnumPermissaoUAU.Inclusao)
 
                 For Each tel In request.Telefones
                     If Not telefones Is Nothing Then
@@ -208,7 +208,7 @@ Namespace Pessoas
                 ' The permission is checked before the phones are read. The person's existence is
                 ' not checked, so an unknown number has no stored phones, nothing is deleted and
                 ' Ok is returned.
-                Dim podeExcluir As Boolean = perm.PossuiPermissao(nomeUsuario, "GETELPES", Comp.EnumPermissaoUAU.permissaoExcluir)
+                Dim podeExcluir As Boolean = perm.PossuiPermissao(nomeUsuario, "GETELPES", Comp.EnumPermissaoUAU.Exclusao)
 
                 If Not podeExcluir Then
                     Return ResponseHandler.NaoAutorizado($"O usuário logado não possui permissão para exclusão no programa GETELPES.")
@@ -280,7 +280,7 @@ Namespace Pessoas
                     Return BadRequest("Preenchimento do request é obrigatório.")
                 End If
 
-                Dim podeConsultar As Boolean = perm.PossuiPermissao(nomeUsuario, "GETELPES", Comp.EnumPermissaoUAU.permissaoConsulta)
+                Dim podeConsultar As Boolean = perm.PossuiPermissao(nomeUsuario, "GETELPES", Comp.EnumPermissaoUAU.Consulta)
 
                 If Not podeConsultar Then
                     Return ResponseHandler.NaoAutorizado($"O usuário logado não possui permissão para consulta no programa GETELPES.")
@@ -333,7 +333,7 @@ Namespace Pessoas
                 Return BadRequest("Preenchimento do request é obrigatório.")
             Else
                 nomeUsuario = AutenticadorHandler.UsuarioAutenticado()
-                Dim possuiPermissaoAlterar = ger.PossuiPermissao(nomeUsuario, "GEBCOPES", Comp.EnumPermissaoUAU.permissaoAlterar)
+                Dim possuiPermissaoAlterar = ger.PossuiPermissao(nomeUsuario, "GEBCOPES", Comp.EnumPermissaoUAU.Alteracao)
 
                 If Not possuiPermissaoAlterar Then
                     Return ResponseHandler.NaoAutorizado($"O usuário logado {nomeUsuario} não possui permissão para alteração no programa GEBCOPES.")

@@ -255,7 +255,7 @@ Namespace Pessoas
                         Using log As New LogAuditoriaLgpd
                             ' One audit entry is written per person shown, with a separate log
                             ' object for each and disposed after each write.
-                            log.GravarLog(EnumStatus.Visualizacao, (New TipoContexto).CadastroPessoaAPI, row("Cod_Pes"))
+                            log.GravarLog(Talledex.UAU.Seguranca.LGPD.enTipoAcao.Consulta, (New TipoContexto).CadastroPessoaAPI, row("Cod_Pes"))
                         End Using
                     Next
 
@@ -347,7 +347,7 @@ Namespace Pessoas
                     Dim dtFiltered As DataTable = New DataView(ds.Tables(0)).ToTable(True, "Cod_Pes")
                     For Each row As DataRow In dtFiltered.Rows
                         Using log As New LogAuditoriaLgpd
-                            log.GravarLog(EnumStatus.Visualizacao, (New TipoContexto).CadastroPessoaAPI, row("Cod_Pes"))
+                            log.GravarLog(Talledex.UAU.Seguranca.LGPD.enTipoAcao.Consulta, (New TipoContexto).CadastroPessoaAPI, row("Cod_Pes"))
                         End Using
                     Next
 
@@ -443,7 +443,7 @@ Namespace Pessoas
         Public Function ConsultarPessoasPorCPFCNPJDataNascimento(request As ConsultarPessoasPorCPFCNPJDataNascimentoRequest) As IHttpActionResult
             Dim PessoaAux As New GerPessoas
             Try
-                Return Utilitarios.RetornaDataSetJson(MetodosGerais.RetornaDataSet(PessoaAux.ConsultarPessoasPorCPFCNPJDataNasc(request.cpf_cnpj, request.data_nasc, Talledex.UAU.Comp.EnumStatus.Nenhum).DefaultView, "Pessoas"))
+                Return Utilitarios.RetornaDataSetJson(MetodosGerais.RetornaDataSet(PessoaAux.ConsultarPessoasPorCPFCNPJDataNasc(request.cpf_cnpj, request.data_nasc, Talledex.UAU.Comp.EnumStatus.Ambos).DefaultView, "Pessoas"))
             Catch ex As Exception
 
                 Return ResponseHandler.ServerError(ex)

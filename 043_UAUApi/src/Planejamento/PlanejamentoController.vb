@@ -23,7 +23,7 @@ Namespace Planejamento
     Public Class PlanejamentoController
         Inherits ApiController
 
-        Private _cachePermissaoUsuario As New Dictionary(Of String, Seguranca.ValidadePermissao)
+        Private _cachePermissaoUsuario As New Dictionary(Of String, Talledex.UAU.Comp.Seguranca.ValidadePermissao)
         Private _cacheEmpresaRowCount As New Dictionary(Of Short, Integer)
         Private _cacheObras As New Dictionary(Of String, Talledex.UAU.Repositorio.Obras)
         Private _cacheAcessoObra As New Dictionary(Of String, Talledex.UAU.Comp.ResultadoExecucao)
@@ -35,7 +35,7 @@ Namespace Planejamento
             Dim linhas As New PlanProd
 
             Try
-                Return RetornaDataSetJson(classe.ConsultarPlanProdPorEmpresaObraProduto(request.empresa, request.obra, request.produto).DefaultView.RetornaDataSet("PlanProd"))
+                Return RetornaDataSetJson(MetodosGerais.RetornaDataSet(classe.ConsultarPlanProdPorEmpresaObraProduto(request.empresa, request.obra, request.produto).DefaultView, "PlanProd"))
             Catch ex As Exception
                 Return ResponseHandler.ServerError(ex)
             End Try
@@ -46,11 +46,11 @@ Namespace Planejamento
             Dim linhas As New PlanProd
 
             Try
-                Return RetornaDataSetJson(classe.ConsultarPlanProdPorChave(request.empresa,
+                Return RetornaDataSetJson(MetodosGerais.RetornaDataSet(classe.ConsultarPlanProdPorChave(request.empresa,
                                                                            request.obra,
                                                                            request.produto,
                                                                            request.contrato,
-                                                                           request.item).DefaultView.RetornaDataSet("PlanProd"))
+                                                                           request.item).DefaultView, "PlanProd"))
             Catch ex As Exception
                 Return ResponseHandler.ServerError(ex)
             End Try
@@ -62,7 +62,7 @@ Namespace Planejamento
                 Dim classeGerObras = New GerObras()
                 Dim rsObras As New Talledex.UAU.Repositorio.Obras
 
-                Return RetornaDataSetJson(classeGerObras.ConsultarObras(request.empresa, request.obra).DefaultView.RetornaDataSet("Obras"))
+                Return RetornaDataSetJson(MetodosGerais.RetornaDataSet(classeGerObras.ConsultarObras(request.empresa, request.obra).DefaultView, "Obras"))
             Catch ex As Exception
                 Return ResponseHandler.ServerError(ex)
             End Try
@@ -101,7 +101,7 @@ Namespace Planejamento
             Dim linhas As New CompIns
 
             Try
-                Return RetornaDataSetJson(classe.ConsultarServicosInsumosPlanejamentoWeb(request.empresa, request.obra).DefaultView.RetornaDataSet("CompIns"))
+                Return RetornaDataSetJson(MetodosGerais.RetornaDataSet(classe.ConsultarServicosInsumosPlanejamentoWeb(request.empresa, request.obra).DefaultView, "CompIns"))
             Catch ex As Exception
                 Return ResponseHandler.ServerError(ex)
             End Try
@@ -390,7 +390,7 @@ Namespace Planejamento
             End Try
         End Function
 
-        Private Function ObterValidadePermissao(login As String, empresa As String, obra As String, codigoPermissao As String, tipoPermissao As EnumPermissaoUAU) As Seguranca.ValidadePermissao
+        Private Function ObterValidadePermissao(login As String, empresa As String, obra As String, codigoPermissao As String, tipoPermissao As EnumPermissaoUAU) As Talledex.UAU.Comp.Seguranca.ValidadePermissao
             Dim cache = String.Format("{0}|{1}|{2}|{3}|{4}", login, empresa, obra, codigoPermissao, tipoPermissao)
 
             Try
@@ -527,7 +527,7 @@ Namespace Planejamento
                 For Each ins In planejamento.Insumos
 
                     permissao = ObterValidadePermissao(login, ins.Empresa, ins.Obra, "OBPLNOBR",
-                                                                    EnumPermissaoUAU.pAlterar)
+                                                                    EnumPermissaoUAU.Alteracao)
 
                     If Not permissao.TemPermissao Then
                         If Not resultado.Mensagem.Contains(permissao.MensValidacao) Then
@@ -887,7 +887,7 @@ Namespace Planejamento
                     Return ResponseHandler.NaoAutorizado(resultadoAcesso.Mensagem)
                 End If
 
-                validacao = classeGerPermissoes.UsuarioPossuiPermissao(usuario, "OBPLNOBR", EnumPermissaoUAU.pConsultar)
+                validacao = classeGerPermissoes.UsuarioPossuiPermissao(usuario, "OBPLNOBR", EnumPermissaoUAU.Consulta)
                 If Not validacao.TemPermissao Then
                     Return ResponseHandler.NaoAutorizado(validacao.MensValidacao)
                 End If
@@ -987,19 +987,19 @@ Namespace Planejamento
 
         <Route("ConsultarAprovacaoPlPendentePorUsuario")>
         <Integracao>
-        <SwaggerResponse(HttpStatusCode.OK, "Aprovação planejamento", GetType(List(Of SolicitacaoAprovacaoPlanejamento)))>
+        <SwaggerResponse(HttpStatusCode.OK, "Aprovação planejamento", GetType(List(Of Models.Planejamento.SolicitacaoAprovacaoPlanejamento)))>
         <SwaggerResponse(HttpStatusCode.BadRequest, "Não foi possível realizar sua requisição.", GetType(ResponseHandler))>
         <SwaggerResponse(HttpStatusCode.InternalServerError, "Ocorreu um erro ao processar sua requisição.", GetType(ResponseHandler))>
         Function ConsultarAprovacaoPlPendentePorUsuario(request As ConsultarAprovacaoPlPendentePorUsuarioRequest) As IHttpActionResult
             Dim classeGerAprovacaoPlanejamento As New GerAprovacaoPlanejamento
-            Dim listaSolicitacaoPlanejamento As New List(Of SolicitacaoAprovacaoPlanejamento)
+            Dim listaSolicitacaoPlanejamento As New List(Of Models.Planejamento.SolicitacaoAprovacaoPlanejamento)
 
             Try
                 listaSolicitacaoPlanejamento = classeGerAprovacaoPlanejamento _
                     .BuscarSolicitacaoPendenteAprovacaoUsuario(request.usuario, request.departamento, request.cargo) _
                     .AsEnumerable _
                     .Select(Function(obj)
-                                Return New SolicitacaoAprovacaoPlanejamento() With {
+                                Return New Models.Planejamento.SolicitacaoAprovacaoPlanejamento() With {
                                     .Num_Sap = obj.Num_Sap,
                                     .Empresa_sap = obj.Empresa_sap,
                                     .Obra_sap = obj.Obra_sap,
@@ -1354,7 +1354,7 @@ Namespace Planejamento
                         resultado = classeGerPlanejamento.VerificarVinculoPlanComOrcamentoPorServico(planejamentoTotalInfo.Empresa_plt, planejamentoTotalInfo.Obra_plt, planejamentoTotalInfo.Prod_plt, planejamentoTotalInfo.Contrato_plt,
                                                                                planejamentoTotalInfo.Item_plt, planejamentoTotalInfo.Serv_plt, AltPlan.O, False)
                         If Not resultado.Sucesso Then
-                            permissao = classegerPermissao.UsuarioPossuiPermissao(req.Usuario, planejamentoTotalInfo.Empresa_plt, planejamentoTotalInfo.Obra_plt, "OBVINCORCPLAN", EnumPermissaoUAU.pAlterar)
+                            permissao = classegerPermissao.UsuarioPossuiPermissao(req.Usuario, planejamentoTotalInfo.Empresa_plt, planejamentoTotalInfo.Obra_plt, "OBVINCORCPLAN", EnumPermissaoUAU.Alteracao)
                             If Not permissao.TemPermissao Then
                                 resultado.AddMensagem(" ")
                                 resultado.AddMensagem($"Para prosseguir, solicite sua permissão de alteração para o programa OBVINCORCPLAN e para a seguinte Empresa|Obra: {planejamentoTotalInfo.Empresa_plt}|{planejamentoTotalInfo.Obra_plt}.")
@@ -1698,7 +1698,7 @@ Namespace Planejamento
                 Dim classeGerAprovacaoPlanejamento As New GerAprovacaoPlanejamento
                 Dim classeGerLogUsoSistema As New GerLogUsoSistema
 
-                Dim listaSolicitacaoPlanejamento As New List(Of SolicitacaoAprovacaoPlanejamento)
+                Dim listaSolicitacaoPlanejamento As New List(Of Models.Planejamento.SolicitacaoAprovacaoPlanejamento)
 
                 listaSolicitacaoPlanejamento = classeGerAprovacaoPlanejamento _
                     .BuscarSolicitacaoPendenteAprovacaoUsuario(request.usuario, request.departamento, request.cargo,
@@ -1706,7 +1706,7 @@ Namespace Planejamento
                                                                request.empresasObras) _
                     .AsEnumerable _
                     .Select(Function(obj)
-                                Return New SolicitacaoAprovacaoPlanejamento() With {
+                                Return New Models.Planejamento.SolicitacaoAprovacaoPlanejamento() With {
                                     .Num_Sap = obj.Num_Sap,
                                     .Empresa_sap = obj.Empresa_sap,
                                     .Obra_sap = obj.Obra_sap,

@@ -143,7 +143,7 @@ Namespace ProcessoPagamento
                     ' The permission is checked whenever NumeroProtocolo is supplied. There is no
                     ' comparison with the stored protocol, so resending the same number still
                     ' writes and logs a change. The value -1 means remove the protocol.
-                    e_security_validadeAlteracoesProcesso = geralPermissoes.UsuarioPossuiPermissao(usuario, "FIPROTOCOLORELADM", EnumPermissaoUAU.Alterar)
+                    e_security_validadeAlteracoesProcesso = geralPermissoes.UsuarioPossuiPermissao(usuario, "FIPROTOCOLORELADM", EnumPermissaoUAU.Alteracao)
                     If Not e_security_validadeAlteracoesProcesso.TemPermissao Then
                         Retorno.AddMensagem(e_security_validadeAlteracoesProcesso.MensValidacao)
                         Retorno.Sucesso = False
@@ -231,7 +231,7 @@ Namespace ProcessoPagamento
                             Return Retorno
                         End If
 
-                        e_security_validadeAlteracoesProcesso = geralPermissoes.UsuarioPossuiPermissao(usuario, "FIALTERABENEFICIARIO", EnumPermissaoUAU.Alterar)
+                        e_security_validadeAlteracoesProcesso = geralPermissoes.UsuarioPossuiPermissao(usuario, "FIALTERABENEFICIARIO", EnumPermissaoUAU.Alteracao)
                         If Not e_security_validadeAlteracoesProcesso.TemPermissao Then
                             Retorno.AddMensagem(e_security_validadeAlteracoesProcesso.MensValidacao)
                             Retorno.Sucesso = False
@@ -551,7 +551,7 @@ Namespace ProcessoPagamento
                     ' A difference in either bank or account enters this block. Both may then be
                     ' written, and the convênio is refreshed from the account lookup.
                     If (repParc_Proc.BanContParc_proc <> processo.Parcela.Banco) Or (repParc_Proc.Conta_Proc <> processo.Parcela.Conta) Then
-                        e_security_validadeAlteracoesProcesso = geralPermissoes.UsuarioPossuiPermissao(usuario, "FIANALISE", EnumPermissaoUAU.Alterar)
+                        e_security_validadeAlteracoesProcesso = geralPermissoes.UsuarioPossuiPermissao(usuario, "FIANALISE", EnumPermissaoUAU.Alteracao)
                         If Not e_security_validadeAlteracoesProcesso.TemPermissao Then
                             Retorno.AddMensagem(e_security_validadeAlteracoesProcesso.MensValidacao)
                             Retorno.Sucesso = False
@@ -690,7 +690,7 @@ Namespace ProcessoPagamento
                 If Not processo.Parcela.Convenio Is Nothing Then
                     If repParc_Proc.ConvenioConta_Proc <> processo.Parcela.Convenio Then
 
-                        e_security_validadeAlteracoesProcesso = geralPermissoes.UsuarioPossuiPermissao(usuario, "FIANALISE", EnumPermissaoUAU.Alterar)
+                        e_security_validadeAlteracoesProcesso = geralPermissoes.UsuarioPossuiPermissao(usuario, "FIANALISE", EnumPermissaoUAU.Alteracao)
                         If Not e_security_validadeAlteracoesProcesso.TemPermissao Then
                             Retorno.AddMensagem(e_security_validadeAlteracoesProcesso.MensValidacao)
                             Retorno.Sucesso = False
@@ -924,7 +924,7 @@ Namespace ProcessoPagamento
 
                 If Not processo.Parcela.DataProrrogacao Is Nothing Then
                     If repParc_Proc.DtPagParc_Proc <> CType(processo.Parcela.DataProrrogacao, Date) Then
-                        e_security_validadeAlteracoesProcesso = geralPermissoes.UsuarioPossuiPermissao(usuario, "FIALTERADTPRORROG", EnumPermissaoUAU.Alterar)
+                        e_security_validadeAlteracoesProcesso = geralPermissoes.UsuarioPossuiPermissao(usuario, "FIALTERADTPRORROG", EnumPermissaoUAU.Alteracao)
                         If Not e_security_validadeAlteracoesProcesso.TemPermissao Then
                             Retorno.AddMensagem(e_security_validadeAlteracoesProcesso.MensValidacao)
                             Retorno.Sucesso = False
@@ -1171,7 +1171,7 @@ Namespace ProcessoPagamento
                         ' comes from the Alterar check.
                         e_security_validadeAlteracoesProcesso = geralPermissoes.UsuarioPossuiPermissao(usuario, "FIALTERAFORN", Constantes.decTipoPermissao.Homologar)
                         If Not e_security_validadeAlteracoesProcesso.TemPermissao Then
-                            e_security_validadeAlteracoesProcesso = geralPermissoes.UsuarioPossuiPermissao(usuario, "FIALTERAFORN", EnumPermissaoUAU.Alterar)
+                            e_security_validadeAlteracoesProcesso = geralPermissoes.UsuarioPossuiPermissao(usuario, "FIALTERAFORN", EnumPermissaoUAU.Alteracao)
                             If Not e_security_validadeAlteracoesProcesso.TemPermissao Then
                                 Retorno.AddMensagem(e_security_validadeAlteracoesProcesso.MensValidacao)
                                 Retorno.Sucesso = False

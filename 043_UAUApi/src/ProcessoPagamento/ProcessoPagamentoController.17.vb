@@ -557,7 +557,7 @@ Partial Public Class ProcessoPagamentoController
             End If
 
             '-------- Verificar se o usuário tem permissão de gerar nota fiscal Obra ----------'
-            tempPermissaoUsuario = oCompServicoPermissoes.UsuarioPossuiPermissao(Usuario, request.Empresa, request.Obra, "CLDOCFISC", EnumPermissaoUAU.incluir)
+            tempPermissaoUsuario = oCompServicoPermissoes.UsuarioPossuiPermissao(Usuario, request.Empresa, request.Obra, "CLDOCFISC", EnumPermissaoUAU.Inclusao)
             ' Requires include permission on CLDOCFISC for this company and site.
             If Not tempPermissaoUsuario.TemPermissao Then
                 Return ResponseHandler.NaoAutorizado(tempPermissaoUsuario.MensValidacao)

@@ -148,7 +148,7 @@ Namespace ProcessoPagamento
 
                     ' Type 13 needs the site cash advance permission. Every other type needs the
                     ' payment assistant permission. Both are checked for inclusion.
-                    Dim resultadoValidacaoPermissao = genPermissoes.UsuarioPossuiPermissao(usuario, request.Empresa, request.Obra, If(request.TipoProcesso = 13, "GEASSISTADIANTCXOBRA", "GEASSISTPGTO"), EnumPermissaoUAU.Incluir)
+                    Dim resultadoValidacaoPermissao = genPermissoes.UsuarioPossuiPermissao(usuario, request.Empresa, request.Obra, If(request.TipoProcesso = 13, "GEASSISTADIANTCXOBRA", "GEASSISTPGTO"), EnumPermissaoUAU.Inclusao)
                     If Not resultadoValidacaoPermissao.TemPermissao Then
                         Return ResponseHandler.NaoAutorizado(resultadoValidacaoPermissao.MensValidacao, "")
                     End If

@@ -82,7 +82,7 @@ Namespace ProcessoPagamento
                 End If
 
                 'verifica se usuario possui a permissao --FIANALISE
-                validade = objGerPermissoes.UsuarioPossuiPermissao(xUsuario, "FIANALISE", EnumPermissaoUAU.Alterar)
+                validade = objGerPermissoes.UsuarioPossuiPermissao(xUsuario, "FIANALISE", EnumPermissaoUAU.Alteracao)
                 If Not validade.TemPermissao Then
                     Return ResponseHandler.NaoAutorizado(validade.MensValidacao, "")
                 End If

@@ -111,7 +111,7 @@ Namespace ProcessoPagamento
                 ' one discount. An empty or missing list skips it.
                 If Not IsNothing(processoRequest.DescontoVinculado) Then
                     If processoRequest.DescontoVinculado.Count > 0 Then
-                        objvalida = objPermissoes.UsuarioPossuiPermissao(usuario, processoRequest.Empresa, processoRequest.Obra, "FIRELPROC", Comp.EnumPermissaoUAU.Inclui)
+                        objvalida = objPermissoes.UsuarioPossuiPermissao(usuario, processoRequest.Empresa, processoRequest.Obra, "FIRELPROC", Comp.EnumPermissaoUAU.Inclusao)
                         If Not objvalida.TemPermissao Then
                             resultadoExecucao.AddMensagem(objvalida.MensValidacao)
                             resultadoExecucao.Sucesso = False

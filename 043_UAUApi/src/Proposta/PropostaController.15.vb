@@ -482,7 +482,7 @@ Namespace Proposta
                     Return ResponseHandler.NaoAutorizado(objResultados.Mensagem, )
                 End If
 
-                Validador = GerPermissao.UsuarioPossuiPermissao(usuario, "VEPEDIDORECEBIMENTO", Comp.EnumPermissaoUAU.Visualizacao)
+                Validador = GerPermissao.UsuarioPossuiPermissao(usuario, "VEPEDIDORECEBIMENTO", Comp.EnumPermissaoUAU.Consulta)
 
                 If Validador.TemPermissao = False Then
                     Return ResponseHandler.NaoAutorizado(Validador.MensValidacao, )

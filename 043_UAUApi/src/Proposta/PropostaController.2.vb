@@ -18,7 +18,7 @@ Namespace Proposta
 
             Try
 
-                Return RetornaDataSetJson(proposta.ConsultarPlanProdPorEmpresaObraVendedor(request.empresa, request.obra, request.nome_pes, request.tipo_contrato).DefaultView.RetornaDataSet("PlanProd"))
+                Return RetornaDataSetJson(MetodosGerais.RetornaDataSet(proposta.ConsultarPlanProdPorEmpresaObraVendedor(request.empresa, request.obra, request.nome_pes, request.tipo_contrato).DefaultView, "PlanProd"))
 
             Catch ex As Exception
                 Return ServerError(ex)
@@ -31,9 +31,9 @@ Namespace Proposta
             Dim proposta As New Talledex.UAU.Comp.GerPropostaVenda
             Try
 
-                Return RetornaDataSetJson(proposta.ConsultarPlanProdPerson(request.status_per, request.empresa, request.obra,
+                Return RetornaDataSetJson(MetodosGerais.RetornaDataSet(proposta.ConsultarPlanProdPerson(request.status_per, request.empresa, request.obra,
                                                                            request.nome_pes, request.numero_proposta, request.cod_prod,
-                                                                           request.data_prop, request.tipo_contrato).DefaultView.RetornaDataSet("Personalizacoes"))
+                                                                           request.data_prop, request.tipo_contrato).DefaultView, "Personalizacoes"))
 
 
             Catch ex As Exception
@@ -105,7 +105,7 @@ Namespace Proposta
             Dim proposta As New Talledex.UAU.Comp.GerObras
             Dim obras As New Talledex.UAU.Repositorio.Obras
             Try
-                Return RetornaDataSetJson(proposta.ConsultarObrasEmpresasPorUsuario(request.usuario).DefaultView.RetornaDataSet("Obras"))
+                Return RetornaDataSetJson(MetodosGerais.RetornaDataSet(proposta.ConsultarObrasEmpresasPorUsuario(request.usuario).DefaultView, "Obras"))
 
             Catch ex As Exception
                 Return ServerError(ex)
@@ -231,7 +231,7 @@ Namespace Proposta
 
                 CAP = categorias.ConsultarCAP
 
-                dsCap = CAP.DefaultView.RetornaDataSet("CAP")
+                dsCap = MetodosGerais.RetornaDataSet(CAP.DefaultView, "CAP")
 
                 Return RetornaDataSetJson(dsCap)
 
@@ -250,7 +250,7 @@ Namespace Proposta
 
                 proprietarios = personalizacoes.BuscarProprietariosPorPersonalizacaoTipoPes(request.empresa, request.produto, request.personalizacao, request.tipo_pessoa)
 
-                Return RetornaDataSetJson(proprietarios.DefaultView.RetornaDataSet("UnidadeProprietario"))
+                Return RetornaDataSetJson(MetodosGerais.RetornaDataSet(proprietarios.DefaultView, "UnidadeProprietario"))
 
 
             Catch ex As Exception

@@ -170,7 +170,7 @@ Partial Public Class PropostaController
             Dim propostaRetorno As New GravarPropostaRequest
 
             'Permissão
-            If Not gerPermissoes.PossuiPermissao(loginUsuario, "CRPROPOSTAVENDA", EnumPermissaoUAU.Consultar) Then
+            If Not gerPermissoes.PossuiPermissao(loginUsuario, "CRPROPOSTAVENDA", EnumPermissaoUAU.Consulta) Then
                 msg = "O usuário de login [" & loginUsuario & "] não possui permissão para Consulta no programa CRPROPOSTAVENDA."
             End If
 

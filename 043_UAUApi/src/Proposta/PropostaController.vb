@@ -79,7 +79,7 @@ Namespace Proposta
 
                 ' The single table carries the repository's TableName. Renaming that repository
                 ' table renames what the client receives.
-                Dim ds As DataSet = MetodosGerais.RetornaDataSet(componentePropostas.ConsultarPropostaPorVendedor(request.status, request.status_proposta, request.num_vendedor), repositorioPropostaVenda.TableName)
+                Dim ds As DataSet = MetodosGerais.RetornaDataSet(componentePropostas.ConsultarPropostaPorVendedor(request.status, request.status_proposta, request.num_vendedor), repositorioPropostaVenda.QuerySource)
 
                 Return Utilitarios.RetornaDataSetJson(ds)
 
@@ -96,7 +96,7 @@ Namespace Proposta
             Dim repositorioPropostaVenda As New Repositorio.PropostaVenda
 
             Try
-                Return Utilitarios.RetornaDataSetJson(MetodosGerais.RetornaDataSet(componentePropostas.ConsultarPropostaVendaPorChave(request.num_proposta), repositorioPropostaVenda.TableName))
+                Return Utilitarios.RetornaDataSetJson(MetodosGerais.RetornaDataSet(componentePropostas.ConsultarPropostaVendaPorChave(request.num_proposta), repositorioPropostaVenda.QuerySource))
 
             Catch ex As Exception
                 Return ServerError(ex, "")
@@ -111,7 +111,7 @@ Namespace Proposta
             Dim repositorioPropostaVendaSeguro As New Repositorio.PropostaVendaSeguro
 
             Try
-                Return Utilitarios.RetornaDataSetJson(MetodosGerais.RetornaDataSet(componentePropostas.ConsultarPropostaVendaSeguro(request.num_proposta), repositorioPropostaVendaSeguro.TableName))
+                Return Utilitarios.RetornaDataSetJson(MetodosGerais.RetornaDataSet(componentePropostas.ConsultarPropostaVendaSeguro(request.num_proposta), repositorioPropostaVendaSeguro.QuerySource))
 
             Catch ex As Exception
                 Return ServerError(ex, "")
@@ -146,34 +146,34 @@ Namespace Proposta
             ' Tables.Add throws on a duplicate name, and the whole request then ends in the Catch.
             Try
                 'CABEÇALHO
-                Dim dtPropostaVenda As DataTable = MetodosGerais.RetornaDataTable(componentePropostas.ConsultarPropostaVendaPorChave(request.numProposta), repositorioPropostaVenda.TableName)
+                Dim dtPropostaVenda As DataTable = MetodosGerais.RetornaDataTable(componentePropostas.ConsultarPropostaVendaPorChave(request.numProposta), repositorioPropostaVenda.QuerySource)
                 dsPropostaVendaInteira.Tables.Add(dtPropostaVenda)
 
                 'CLIENTES
-                Dim dtPropostaClientes As DataTable = MetodosGerais.RetornaDataTable(componentePropostas.ConsultarPropostaClientes(request.numProposta), repositorioPropostaClientes.TableName)
+                Dim dtPropostaClientes As DataTable = MetodosGerais.RetornaDataTable(componentePropostas.ConsultarPropostaClientes(request.numProposta), repositorioPropostaClientes.QuerySource)
                 dsPropostaVendaInteira.Tables.Add(dtPropostaClientes)
 
                 'ITENS
-                Dim dtPropostaItens As DataTable = MetodosGerais.RetornaDataTable(componentePropostas.ConsultarPropostaItens(request.numProposta), repositorioPropostaItens.TableName)
+                Dim dtPropostaItens As DataTable = MetodosGerais.RetornaDataTable(componentePropostas.ConsultarPropostaItens(request.numProposta), repositorioPropostaItens.QuerySource)
                 dsPropostaVendaInteira.Tables.Add(dtPropostaItens)
 
                 'COMISSÃO
-                Dim dtPropostaComissao As DataTable = MetodosGerais.RetornaDataTable(componentePropostas.ConsultarPropostaComissao(request.numProposta), repositorioPropostaComissao.TableName)
+                Dim dtPropostaComissao As DataTable = MetodosGerais.RetornaDataTable(componentePropostas.ConsultarPropostaComissao(request.numProposta), repositorioPropostaComissao.QuerySource)
                 dsPropostaVendaInteira.Tables.Add(dtPropostaComissao)
 
                 'INDEXADORES
-                Dim dtPropostaPlanoIndexador As DataTable = MetodosGerais.RetornaDataTable(componentePropostas.ConsultarPropostaPlanoIndexador(request.numProposta), repositorioPropostaPlanoIndexador.TableName)
+                Dim dtPropostaPlanoIndexador As DataTable = MetodosGerais.RetornaDataTable(componentePropostas.ConsultarPropostaPlanoIndexador(request.numProposta), repositorioPropostaPlanoIndexador.QuerySource)
                 dsPropostaVendaInteira.Tables.Add(dtPropostaPlanoIndexador)
 
                 'Parcelas
-                Dim dtPropostaParcela As DataTable = MetodosGerais.RetornaDataTable(componentePropostas.ConsultarPropostaParcela(request.numProposta, GerPropostaVenda.EnumOrderPropostaParcela.NumParc, False), repositorioPropostaParcela.TableName)
+                Dim dtPropostaParcela As DataTable = MetodosGerais.RetornaDataTable(componentePropostas.ConsultarPropostaParcela(request.numProposta, GerPropostaVenda.EnumOrderPropostaParcela.NumParc, False), repositorioPropostaParcela.QuerySource)
                 dsPropostaVendaInteira.Tables.Add(dtPropostaParcela)
 
                 ' Log
-                Dim dtPropostaLogParc As DataTable = MetodosGerais.RetornaDataTable(componentePropostas.ConsultarPropostaLogParc(request.numProposta, ""), repositorioPropostaLogParc.TableName)
+                Dim dtPropostaLogParc As DataTable = MetodosGerais.RetornaDataTable(componentePropostas.ConsultarPropostaLogParc(request.numProposta, ""), repositorioPropostaLogParc.QuerySource)
                 dsPropostaVendaInteira.Tables.Add(dtPropostaLogParc)
 
-                Dim dtPropostaModeloParc As DataTable = MetodosGerais.RetornaDataTable(componentePropostas.ConsultarPropostaModeloParc(request.numProposta), repositorioPropostaModeloParc.TableName)
+                Dim dtPropostaModeloParc As DataTable = MetodosGerais.RetornaDataTable(componentePropostas.ConsultarPropostaModeloParc(request.numProposta), repositorioPropostaModeloParc.QuerySource)
                 dsPropostaVendaInteira.Tables.Add(dtPropostaModeloParc)
 
                 'SEGURO
@@ -181,23 +181,23 @@ Namespace Proposta
                 dsPropostaVendaInteira.Tables.Add(dtPropostaSeguro)
 
                 ''COMISSÃO PARCELAMENTO
-                Dim dtPropostaComissaoParcelamento As DataTable = MetodosGerais.RetornaDataTable(componenteComissao.ConsultarPropComisParc(request.numProposta), repositorioPropostaComissaoParcelamento.TableName)
+                Dim dtPropostaComissaoParcelamento As DataTable = MetodosGerais.RetornaDataTable(componenteComissao.ConsultarPropComisParc(request.numProposta), repositorioPropostaComissaoParcelamento.QuerySource)
                 dsPropostaVendaInteira.Tables.Add(dtPropostaComissaoParcelamento)
 
                 ''CUSTAS RETENÇÃO PARCELAMENTO
-                Dim dtpropostacustasRetencaoParcela As DataTable = MetodosGerais.RetornaDataTable(componentePropostas.ConsultarPropostaCustasRetencaoParc(request.numProposta), repositorioPropostaCustasRetencaoParcela.TableName)
+                Dim dtpropostacustasRetencaoParcela As DataTable = MetodosGerais.RetornaDataTable(componentePropostas.ConsultarPropostaCustasRetencaoParc(request.numProposta), repositorioPropostaCustasRetencaoParcela.QuerySource)
                 dsPropostaVendaInteira.Tables.Add(dtpropostacustasRetencaoParcela)
 
                 ''CUSTAS RETENÇÃO 
-                Dim dtpropostacustasRetencao As DataTable = MetodosGerais.RetornaDataTable(componentePropostas.ConsultarPropostaCustasRetencao(request.numProposta), repositorioPropostaCustasRetencao.TableName)
+                Dim dtpropostacustasRetencao As DataTable = MetodosGerais.RetornaDataTable(componentePropostas.ConsultarPropostaCustasRetencao(request.numProposta), repositorioPropostaCustasRetencao.QuerySource)
                 dsPropostaVendaInteira.Tables.Add(dtpropostacustasRetencao)
 
                 ''PROPOSTA SHOPPING 
-                Dim dtPropostaShopping As DataTable = MetodosGerais.RetornaDataTable(componentePropostas.ConsultarPropostaShopping(request.numProposta), repositorioPropostaShopping.TableName)
+                Dim dtPropostaShopping As DataTable = MetodosGerais.RetornaDataTable(componentePropostas.ConsultarPropostaShopping(request.numProposta), repositorioPropostaShopping.QuerySource)
                 dsPropostaVendaInteira.Tables.Add(dtPropostaShopping)
 
                 ''PROPOSTA CAP 
-                Dim dtPropostaCAP As DataTable = MetodosGerais.RetornaDataTable(componentePropostas.ConsultarPropostaCAP(request.numProposta), repositorioPropostaCAP.TableName)
+                Dim dtPropostaCAP As DataTable = MetodosGerais.RetornaDataTable(componentePropostas.ConsultarPropostaCAP(request.numProposta), repositorioPropostaCAP.QuerySource)
                 dsPropostaVendaInteira.Tables.Add(dtPropostaCAP)
 
                 ' Tables are serialized in the order added. A failure in any one section discards
@@ -224,11 +224,11 @@ Namespace Proposta
 
             Try
                 'CABEÇALHO
-                Dim dtPropostaVenda As DataTable = MetodosGerais.RetornaDataTable(componentePropostas.ConsultarPropostaVendaPorChave(request.num_proposta), repositorioPropostaVenda.TableName)
+                Dim dtPropostaVenda As DataTable = MetodosGerais.RetornaDataTable(componentePropostas.ConsultarPropostaVendaPorChave(request.num_proposta), repositorioPropostaVenda.QuerySource)
                 dsPropostaVenda.Tables.Add(dtPropostaVenda)
 
                 'CLIENTES
-                Dim dtPropostaClientes As DataTable = MetodosGerais.RetornaDataTable(componentePropostas.ConsultarPropostaClientes(request.num_proposta), repositorioPropostaClientes.TableName)
+                Dim dtPropostaClientes As DataTable = MetodosGerais.RetornaDataTable(componentePropostas.ConsultarPropostaClientes(request.num_proposta), repositorioPropostaClientes.QuerySource)
 
                 'Inclui o telefone dos prospects
                 dtPropostaClientes.Columns.Add(New DataColumn("Telefone_ppt", GetType(String)))
@@ -266,15 +266,15 @@ Namespace Proposta
                 dsPropostaVenda.Tables.Add(dtPropostaClientes)
 
                 'ITENS
-                Dim dtPropostaItens As DataTable = MetodosGerais.RetornaDataTable(componentePropostas.ConsultarPropostaItens(request.num_proposta), repositorioPropostaItens.TableName)
+                Dim dtPropostaItens As DataTable = MetodosGerais.RetornaDataTable(componentePropostas.ConsultarPropostaItens(request.num_proposta), repositorioPropostaItens.QuerySource)
                 dsPropostaVenda.Tables.Add(dtPropostaItens)
 
                 ' Log
-                Dim dtPropostaLogParc As DataTable = MetodosGerais.RetornaDataTable(componentePropostas.ConsultarPropostaLogParc(request.num_proposta, ""), repositorioPropostaLogParc.TableName)
+                Dim dtPropostaLogParc As DataTable = MetodosGerais.RetornaDataTable(componentePropostas.ConsultarPropostaLogParc(request.num_proposta, ""), repositorioPropostaLogParc.QuerySource)
                 dsPropostaVenda.Tables.Add(dtPropostaLogParc)
 
                 'INDEXADORES
-                Dim dtPropostaPlanoIndexador As DataTable = MetodosGerais.RetornaDataTable(componentePropostas.ConsultarPropostaPlanoIndexador(request.num_proposta), repositorioPropostaPlanoIndexador.TableName)
+                Dim dtPropostaPlanoIndexador As DataTable = MetodosGerais.RetornaDataTable(componentePropostas.ConsultarPropostaPlanoIndexador(request.num_proposta), repositorioPropostaPlanoIndexador.QuerySource)
                 dsPropostaVenda.Tables.Add(dtPropostaPlanoIndexador)
 
                 Return Utilitarios.RetornaDataSetJson(dsPropostaVenda)
@@ -293,7 +293,7 @@ Namespace Proposta
             Try
                 ' Only the values from the request vary. The literal arguments are fixed for every
                 ' call through this endpoint.
-                Dim ds As DataSet = MetodosGerais.RetornaDataSet(componentePropostas.ConsultarProposta(request.enumopcaocons_prop, request.status, request.status_aprov, request.empresa, request.emp_obra, "", "0", request.cod_resp, request.todos_proposta, "", "", "", False), repositorioPropostaVenda.TableName)
+                Dim ds As DataSet = MetodosGerais.RetornaDataSet(componentePropostas.ConsultarProposta(request.enumopcaocons_prop, request.status, request.status_aprov, request.empresa, request.emp_obra, "", "0", request.cod_resp, request.todos_proposta, "", "", "", False), repositorioPropostaVenda.QuerySource)
 
                 Return Utilitarios.RetornaDataSetJson(ds)
             Catch ex As Exception
@@ -411,7 +411,7 @@ Namespace Proposta
         Public Function BuscaIndicesReajuste() As IHttpActionResult
             Dim componenteTipoVenc As New GerIndices
 
-            Dim indicesPorStatus As DataSet = MetodosGerais.RetornaDataSet(componenteTipoVenc.ConsultarIndicesPorStatus(Talledex.UAU.Comp.EnumStatusAtivoInativoFiltro.Todos), "Reajuste")
+            Dim indicesPorStatus As DataSet = MetodosGerais.RetornaDataSet(componenteTipoVenc.ConsultarIndicesPorStatus(Talledex.UAU.Comp.EnumStatusAtivoInativoFiltro.Ambos), "Reajuste")
 
             Return Utilitarios.RetornaDataSetJson(indicesPorStatus)
         End Function

@@ -249,7 +249,7 @@ Namespace Reserva
                 oRetorno.Continua = True
                 oRetorno.Sucesso = True
                 usuarioLogado = AutenticadorHandler.UsuarioAutenticado
-                oValidacao = oGerPermissao.UsuarioPossuiPermissao(usuarioLogado, "OBRESERVA", Talledex.UAU.Comp.EnumPermissaoUAU.Exclui)
+                oValidacao = oGerPermissao.UsuarioPossuiPermissao(usuarioLogado, "OBRESERVA", Talledex.UAU.Comp.EnumPermissaoUAU.Exclusao)
 
                 If Not oValidacao.TemPermissao Then
                     oRetorno.AddMensagem(oValidacao.MensValidacao)
@@ -311,7 +311,7 @@ Namespace Reserva
 
                 ' Obter o usuário logado através da autenticação
                 usuarioLogado = AutenticadorHandler.UsuarioAutenticado
-                oValidacao = oGerPermissao.UsuarioPossuiPermissao(usuarioLogado, "OBRESERVA", Talledex.UAU.Comp.EnumPermissaoUAU.Visualiza)
+                oValidacao = oGerPermissao.UsuarioPossuiPermissao(usuarioLogado, "OBRESERVA", Talledex.UAU.Comp.EnumPermissaoUAU.Consulta)
 
                 If Not oValidacao.TemPermissao Then
                     Return ResponseHandler.BadRequest(oValidacao.MensValidacao.ToString)
@@ -348,7 +348,7 @@ Namespace Reserva
 
                 ' Obter o usuário logado através da autenticação
                 usuarioLogado = AutenticadorHandler.UsuarioAutenticado
-                oValidacao = oGerPermissao.UsuarioPossuiPermissao(usuarioLogado, "OBRESERVA", Talledex.UAU.Comp.EnumPermissaoUAU.Visualiza)
+                oValidacao = oGerPermissao.UsuarioPossuiPermissao(usuarioLogado, "OBRESERVA", Talledex.UAU.Comp.EnumPermissaoUAU.Consulta)
 
                 If Not oValidacao.TemPermissao Then
                     Return ResponseHandler.BadRequest(oValidacao.MensValidacao.ToString)
@@ -383,7 +383,7 @@ Namespace Reserva
 
                 ' Obter o usuário logado através da autenticação
                 usuarioLogado = AutenticadorHandler.UsuarioAutenticado
-                oValidacao = oGerPermissao.UsuarioPossuiPermissao(usuarioLogado, "OBRESERVA", Talledex.UAU.Comp.EnumPermissaoUAU.Visualiza)
+                oValidacao = oGerPermissao.UsuarioPossuiPermissao(usuarioLogado, "OBRESERVA", Talledex.UAU.Comp.EnumPermissaoUAU.Consulta)
 
                 If Not oValidacao.TemPermissao Then
                     Return ResponseHandler.BadRequest(oValidacao.MensValidacao.ToString)
@@ -418,7 +418,7 @@ Namespace Reserva
 
                 ' Obter o usuário logado através da autenticação
                 usuarioLogado = AutenticadorHandler.UsuarioAutenticado
-                oValidacao = oGerPermissao.UsuarioPossuiPermissao(usuarioLogado, "OBRESERVA", Talledex.UAU.Comp.EnumPermissaoUAU.Visualiza)
+                oValidacao = oGerPermissao.UsuarioPossuiPermissao(usuarioLogado, "OBRESERVA", Talledex.UAU.Comp.EnumPermissaoUAU.Consulta)
 
                 If Not oValidacao.TemPermissao Then
                     Return ResponseHandler.BadRequest(oValidacao.MensValidacao.ToString)
@@ -453,7 +453,7 @@ Namespace Reserva
 
                 ' Obter o usuário logado através da autenticação
                 usuarioLogado = AutenticadorHandler.UsuarioAutenticado
-                oValidacao = oGerPermissao.UsuarioPossuiPermissao(usuarioLogado, "OBRESERVA", Talledex.UAU.Comp.EnumPermissaoUAU.Visualiza)
+                oValidacao = oGerPermissao.UsuarioPossuiPermissao(usuarioLogado, "OBRESERVA", Talledex.UAU.Comp.EnumPermissaoUAU.Consulta)
 
                 If Not oValidacao.TemPermissao Then
                     Return ResponseHandler.BadRequest(oValidacao.MensValidacao.ToString)
@@ -533,7 +533,7 @@ Namespace Reserva
 
                 If IsNullOrEmptyObject("", drReserva, "Num_rsv") OrElse Integer.Parse(drReserva("Num_rsv").ToString) = 0 Then
                     novaReserva = True
-                    oValidadePermissaoReserva = oGerPermissao.UsuarioPossuiPermissao(usuarioLogado, "OBRESERVA", Talledex.UAU.Comp.EnumPermissaoUAU.Inclui)
+                    oValidadePermissaoReserva = oGerPermissao.UsuarioPossuiPermissao(usuarioLogado, "OBRESERVA", Talledex.UAU.Comp.EnumPermissaoUAU.Inclusao)
 
                     If Not oValidadePermissaoReserva.TemPermissao Then
                         oRetorno.AddMensagem(oValidadePermissaoReserva.MensValidacao)
@@ -542,7 +542,7 @@ Namespace Reserva
                     End If
                 Else
                     novaReserva = False
-                    oValidadePermissaoReserva = oGerPermissao.UsuarioPossuiPermissao(usuarioLogado, "OBRESERVA", Talledex.UAU.Comp.EnumPermissaoUAU.Altera)
+                    oValidadePermissaoReserva = oGerPermissao.UsuarioPossuiPermissao(usuarioLogado, "OBRESERVA", Talledex.UAU.Comp.EnumPermissaoUAU.Alteracao)
 
                     If Not oValidadePermissaoReserva.TemPermissao Then
                         oRetorno.AddMensagem(oValidadePermissaoReserva.MensValidacao)

@@ -153,7 +153,7 @@ Public Class SegurancaController
             Using CompObra As New GerObras
                 Dim Info As New Repositorio.Obras
                 Dim be = CompObra.ConsultarObrasEmpresasPorUsuario(request.login_usuario, 0)
-                Return Utilitarios.RetornaDataSetJson(be.DefaultView.RetornaDataSet("Obras"))
+                Return Utilitarios.RetornaDataSetJson(MetodosGerais.RetornaDataSet(be.DefaultView, "Obras"))
             End Using
         Catch ex As Exception
             Return ResponseHandler.ServerError(ex)
@@ -166,7 +166,7 @@ Public Class SegurancaController
             Using CompObra As New GerObras
                 Dim Info As New Repositorio.Obras
                 Dim be = CompObra.ConsultarObrasEmpresasPorUsuario(request.usuario, request.empresa)
-                Return Utilitarios.RetornaDataSetJson(be.DefaultView.RetornaDataSet("Obras"))
+                Return Utilitarios.RetornaDataSetJson(MetodosGerais.RetornaDataSet(be.DefaultView, "Obras"))
             End Using
         Catch ex As Exception
             Return ResponseHandler.ServerError(ex)
@@ -185,7 +185,7 @@ Public Class SegurancaController
                 Return Ok(ds.Tables(0).Rows(0)("MetodoLogin_RgrShUAU").ToString())
             Else
 
-                Return Ok(Of MetodoLogin)(MetodoLogin.Base)
+                Return Ok(Of MetodoLogin)(MetodoLogin.UsuarioUAU)
             End If
 
         Catch ex As Exception
@@ -212,7 +212,7 @@ Public Class SegurancaController
             If objRegraSenha.RowCount = 0 Then
                 objRegraSenha.AddNew(PadraoRegrasSenhaUau)
             End If
-            Return objRegraSenha.DefaultView.RetornaDataSet()
+            Return MetodosGerais.RetornaDataSet(objRegraSenha.DefaultView)
         Catch ex As Exception
             Throw
         End Try
@@ -287,7 +287,7 @@ Public Class SegurancaController
         Dim CompSeguranca As New GerSeguranca
         Try
             If String.IsNullOrEmpty(request.senha_criptografada) Then
-                request.senha_criptografada = Utils.Criptografia.CriptografaSenhaUAU(request.senha)
+                request.senha_criptografada = Talledex.UAU.Utils.Criptografia.CriptografaSenhaUAU(request.senha)
             End If
 
             CompSeguranca.AlterarSenha(request.usuario, request.senha, request.senha_criptografada)
@@ -310,7 +310,7 @@ Public Class SegurancaController
             Using CompObra As New GerObras
                 Dim Info As New Repositorio.Obras
                 Dim be = CompObra.ConsultarObrasEmpresasContratosPorUsuario(request.login_usuario, 0)
-                Return Utilitarios.RetornaDataSetJson(be.DefaultView.RetornaDataSet("Obras"))
+                Return Utilitarios.RetornaDataSetJson(MetodosGerais.RetornaDataSet(be.DefaultView, "Obras"))
             End Using
         Catch ex As Exception
             Return ResponseHandler.ServerError(ex)

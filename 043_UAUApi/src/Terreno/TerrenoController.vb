@@ -113,7 +113,7 @@ Public Class TerrenoController
     Public Function ConsultarArquivosVinculadosAoTerrenoPorCodigoTerr(request As ConsultarArquivosVinculadosAoTerrenoPorCodigoTerrRequest) As System.Web.Http.IHttpActionResult
         Try
             Dim gerTerreno As New Talledex.UAU.Comp.GerTerreno
-            Dim terrenoRegistro As Repositorio.Terreno
+            Dim terrenoRegistro As Repositorio.ArquivoVinculado
             terrenoRegistro = gerTerreno.ConsultarArquivosVinculadosAoTerrenoPorCodigoTerr(request.codigo_terreno)
             Dim ds As New DataSet
             Dim da As New System.Data.OleDb.OleDbDataAdapter
@@ -190,7 +190,7 @@ Public Class TerrenoController
     Public Function ConsultarPropostaPorCodigoTerreno(request As ConsultarPropostaPorCodigoTerrenoRequest) As System.Web.Http.IHttpActionResult
         Try
             Dim gerTerreno As New Talledex.UAU.Comp.GerTerreno
-            Dim terrenoRegistro As Repositorio.Terreno
+            Dim terrenoRegistro As Repositorio.OfertaTerreno
             terrenoRegistro = gerTerreno.ConsultarPropostaDoTerreno(request.codigo_terreno)
             Dim ds As New DataSet
             Dim da As New System.Data.OleDb.OleDbDataAdapter

@@ -112,7 +112,7 @@ Namespace Usuarios
         Public Function GravarUsuario(request As GravarUsuarioRequest) As IHttpActionResult
             Dim gerenUsuarios As New GerUsuarios
             Try
-                Dim usuario As New Usuario.Usuario
+                Dim usuario As New Talledex.UAU.Comp.Usuario.Usuario
                 usuario.UsrInfo = Utilitarios.ConvertModelOrInfo(Of UsuariosInfo)(request.usr.UsrInfo)
                 usuario.LoginUsrOrigem = request.usr.LoginUsrOrigem
                 usuario.CopiaLotacaoDepartamento = request.usr.CopiaLotacaoDepartamento
@@ -139,9 +139,9 @@ Namespace Usuarios
         Public Function CopiarPerfilDeOutroUsuario(request As CopiarPerfilDeOutroUsuarioRequest) As IHttpActionResult
             Dim gerenUsuarios As New GerUsuarios
             Dim info As New UsuariosInfo
-            Dim usuario As New Usuario.Usuario
+            Dim usuario As New Talledex.UAU.Comp.Usuario.Usuario
             Try
-                usuario = Utilitarios.ConvertModelOrInfo(Of Usuario.Usuario)(request.usr)
+                usuario = Utilitarios.ConvertModelOrInfo(Of Talledex.UAU.Comp.Usuario.Usuario)(request.usr)
                 usuario.UsrInfo = Utilitarios.ConvertModelOrInfo(Of UsuariosInfo)(request.usr.UsrInfo)
 
                 Return Ok(gerenUsuarios.CopiarPerfilDeOutroUsuario(usuario))

@@ -49,7 +49,7 @@ Partial Public Class VendaController
 
             ' This is a global permission check. Unlike the discount check when recording an
             ' order, it is not scoped to company or project.
-            vp = gc.UsuarioPossuiPermissao(usuarioLogado, "FIRESVENDA", Comp.EnumPermissaoUAU.Consultar)
+            vp = gc.UsuarioPossuiPermissao(usuarioLogado, "FIRESVENDA", Comp.EnumPermissaoUAU.Consulta)
 
             If Not vp.TemPermissao Then
                 Return ResponseHandler.NaoAutorizado(vp.MensValidacao)
@@ -486,7 +486,7 @@ Partial Public Class VendaController
                 Return ResponseHandler.NaoAutorizado(rs.Mensagem)
             End If
 
-            vp = gc.UsuarioPossuiPermissao(usuarioLogado, "VEPEDIDORECEBIMENTO", Comp.EnumPermissaoUAU.Consultar)
+            vp = gc.UsuarioPossuiPermissao(usuarioLogado, "VEPEDIDORECEBIMENTO", Comp.EnumPermissaoUAU.Consulta)
             If Not vp.TemPermissao Then
                 Return ResponseHandler.NaoAutorizado(vp.MensValidacao)
             End If

@@ -61,7 +61,7 @@ Namespace Venda
                     Dim strUsuario As String = AutenticadorHandler.UsuarioAutenticado()
                     ' Needs ALTERAÇÃO rights on VEDATAPRORROGACAO. The user name is taken once
                     ' here and reused for the prorogation record.
-                    If Not objGerPermissoes.PossuiPermissao(strUsuario, "VEDATAPRORROGACAO", EnumPermissaoUAU.Alterar) Then
+                    If Not objGerPermissoes.PossuiPermissao(strUsuario, "VEDATAPRORROGACAO", EnumPermissaoUAU.Alteracao) Then
                         resultadoExec.Mensagem = "O usuário, " & strUsuario & ", não possui permissão de ALTERAÇÃO no programa VEDATAPRORROGACAO!"
                         resultadoExec.Sucesso = False
                         Return ResponseHandler.OkResultadoExecusao(resultadoExec, "")

@@ -45,7 +45,7 @@ Partial Public Class VendaController
             If oResultadoExecucao.Sucesso = False Then Return ResponseHandler.NaoAutorizado(oResultadoExecucao.Mensagem)
 
             'Verificar permissão do usuário para rotina de campanha
-            oValidadePermissao = oGerPermissao.UsuarioPossuiPermissao(usuario, "FIRESVENDA", Talledex.UAU.Comp.EnumPermissaoUAU.VISUALIZAR)
+            oValidadePermissao = oGerPermissao.UsuarioPossuiPermissao(usuario, "FIRESVENDA", Talledex.UAU.Comp.EnumPermissaoUAU.Consulta)
             If Not oValidadePermissao.TemPermissao Then Return ResponseHandler.NaoAutorizado(oValidadePermissao.MensValidacao)
 
             oDtoCampanhaDescontoVigente = oGerCampanhaDesconto.RetornarCampanhaDescontoVigenteVenda(request.codigoEmpresa, request.codigoObra, request.numeroVenda, request.dataCalculo.Date, request.dataCorrecao.Date, usuario)
@@ -121,7 +121,7 @@ Partial Public Class VendaController
             If oResultadoExecucao.Sucesso = False Then Return ResponseHandler.NaoAutorizado(oResultadoExecucao.Mensagem)
 
             'Verificar permissão do usuário para consultar o resumo da venda
-            oValidadePermissao = oGerPermissao.UsuarioPossuiPermissao(_usuario, "FIRESVENDA", Talledex.UAU.Comp.EnumPermissaoUAU.VISUALIZAR)
+            oValidadePermissao = oGerPermissao.UsuarioPossuiPermissao(_usuario, "FIRESVENDA", Talledex.UAU.Comp.EnumPermissaoUAU.Consulta)
             If Not oValidadePermissao.TemPermissao Then Return ResponseHandler.NaoAutorizado(oValidadePermissao.MensValidacao)
 
             oResultadoExecucao = oGerVenda.VerificaResumoVendaExiste(request.codigoEmpresa, request.codigoObra, request.numeroVenda)

@@ -201,7 +201,7 @@ Namespace Validacoes
                 ' wording.
                 Select Case OrigemEntrada
 
-                    Case GerNotaFiscalEntrada.TipoEnderecoEntrada.Entrada
+                    Case GerNotaFiscalEntrada.TipoEnderecoEntrada.Emitente
                         'Remetente
                         DescricaoLocal = "do remetente"
 

@@ -411,7 +411,7 @@ Namespace ObjetosDeNegocio.Venda
       End Property
 
       Public Function QuantidadeDeParcelasPorStatusDeRecebimento(ByVal statusRecebimento As SimNao) As Integer
-         Return (From parcela In Parcelas Where parcela.StatusDeBaixaSpecified = statusRecebimento Select parcela).ToList.Count
+         Return (From parcela In Parcelas Where parcela.ParcelaRecebida = statusRecebimento Select parcela).ToList.Count
       End Function
 
       Public Function QuantidadeClientesParaEmitirBoleto() As Integer

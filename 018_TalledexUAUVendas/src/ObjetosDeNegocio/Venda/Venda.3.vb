@@ -377,7 +377,7 @@ Namespace ObjetosDeNegocio.Venda
                 Else
                     ' The CEF contract goes through TrocarCaracteresEspeciaisDoTexto(4) first.
                     ' Quotes are doubled afterwards, on the text that result holds.
-                    strSQL.AppendFormat(" , '{0}'", Replace(ContratoCaixaEconomicaFederal.TrocarCaracteresEspeciaisDoTexto(4), "'", "''"))
+                    strSQL.AppendFormat(" , '{0}'", Replace(TrocarCaracteresEspeciaisDoTexto(ContratoCaixaEconomicaFederal, 4), "'", "''"))
                 End If
 
                 strSQL.AppendFormat(" ,  {0} ", Atividade & "")

@@ -743,7 +743,7 @@ Public Class AcompanhamentoServico
     Public Function ValidarPermissao(programa As String, permissao As EnumPermissaoUAU, usuario As String) As ResultadoExecucao
         Dim resultado As New ResultadoExecucao
         Dim oGerPermissoes As New GerPermissoes
-        Dim validadePermissao As New Seguranca.ValidadePermissao
+        Dim validadePermissao As New Comp.Seguranca.ValidadePermissao
         Try
             validadePermissao = oGerPermissoes.UsuarioPossuiPermissao(usuario, programa, permissao)
             resultado.Sucesso = validadePermissao.TemPermissao

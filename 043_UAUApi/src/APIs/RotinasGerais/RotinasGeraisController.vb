@@ -408,7 +408,7 @@ Namespace APIs.RotinasGerais
 
                 Dim usuarioAutenticado As String = AutenticadorHandler.UsuarioAutenticado()
                 Dim validadePermissao As New ValidadePermissao
-                validadePermissao = (New GerPermissoes).UsuarioPossuiPermissao(usuarioAutenticado, "GECONSGER", EnumPermissaoUAU.Consultar)
+                validadePermissao = (New GerPermissoes).UsuarioPossuiPermissao(usuarioAutenticado, "GECONSGER", EnumPermissaoUAU.Consulta)
                 If Not validadePermissao.TemPermissao Then
                     Return ResponseHandler.NaoAutorizado(validadePermissao.MensValidacao)
                 End If
@@ -440,7 +440,7 @@ Namespace APIs.RotinasGerais
 
                 Dim usuarioAutenticado As String = AutenticadorHandler.UsuarioAutenticado()
                 Dim validadePermissao As New ValidadePermissao
-                validadePermissao = (New GerPermissoes).UsuarioPossuiPermissao(usuarioAutenticado, "GECONSGER", EnumPermissaoUAU.Consultar)
+                validadePermissao = (New GerPermissoes).UsuarioPossuiPermissao(usuarioAutenticado, "GECONSGER", EnumPermissaoUAU.Consulta)
                 If Not validadePermissao.TemPermissao Then
                     Return ResponseHandler.NaoAutorizado(validadePermissao.MensValidacao)
                 End If
@@ -637,7 +637,7 @@ Namespace APIs.RotinasGerais
                     Return resultado
                 End If
 
-                If Not permissao.PossuiPermissao(AutenticadorHandler.UsuarioAutenticado(), "GECONSGER", EnumPermissaoUAU.Incluir) Then
+                If Not permissao.PossuiPermissao(AutenticadorHandler.UsuarioAutenticado(), "GECONSGER", EnumPermissaoUAU.Inclusao) Then
                     resultado = ResponseHandler.BadRequest("O usuário " & AutenticadorHandler.UsuarioAutenticado & ", não possui permissão de INCLUSÃO no programa PRM_GECONSGER!")
                     Return resultado
                 End If

@@ -1182,7 +1182,7 @@ Namespace ClassesDeNegocio.NFEntrada
 
                 ' The closing-period check covers both the emission and the entry date. The
                 ' caller's permission-and-confirmation flag is passed through to it.
-                objResultadoExecValidacaoFechamento = objValidacoesNotaFiscal.ValidaFechamentoPorData(UsuarioLogado, NotaFiscalEnt.Empresa_nfe, NotaFiscalEnt.DataEmis_nfe, NotaFiscalEnt.DataSaiEnt_nfe, False, UsuarioTemPermissaoEConfirmouAlteracao)
+                objResultadoExecValidacaoFechamento = objValidacoesNotaFiscal.ValidaFechamentoPorData(UsuarioLogado, NotaFiscalEnt.Empresa_nfe, NotaFiscalEnt.DataEmis_nfe, NotaFiscalEnt.DataSaiEnt_nfe, False, UsuarioTemPermissaoEConfirmouAlteracao, False)
                 If Not objResultadoExecValidacaoFechamento.Sucesso Then
                     objResultadoExecucao.AddMensagem(objResultadoExecValidacaoFechamento.Mensagem)
                     objResultadoExecucao.Sucesso = False

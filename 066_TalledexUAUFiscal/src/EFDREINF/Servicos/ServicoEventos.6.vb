@@ -59,7 +59,7 @@ Namespace EFDREINF.Servicos
                     ultima = (vlrDiaEnvio & "/" & dadosBase.DataReferencia.AddMonths(1).ToString("MM/yyyy"))
                 End If
             Catch ex As Exception
-                ultima = RetornaInicioFimMes(TipoDataRetorno.Fim, dadosBase.DataReferencia.AddMonths(1))
+                ultima = RetornaInicioFimMes(TipoDataRetorno.FinalMes, dadosBase.DataReferencia.AddMonths(1))
             End Try
 
             ' Both late checks below use this adjusted date, not the raw one.

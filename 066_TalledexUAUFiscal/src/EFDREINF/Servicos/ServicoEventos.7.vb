@@ -46,7 +46,7 @@ Namespace EFDREINF.Servicos
                 ' Reached when the built text is not a valid date, e.g. a cutoff of 31 for a
                 ' 30-day month. The deadline then falls back to the last day of the month after
                 ' DataReferencia.
-                dtDataLimitePagamento = UAU.Comp.MetodosGerais.RetornaInicioFimMes(UAU.Comp.Enumeradores.TipoDataRetorno.Fim, dadosBase.DataReferencia.AddMonths(1))
+                dtDataLimitePagamento = UAU.Comp.MetodosGerais.RetornaInicioFimMes(UAU.Comp.Enumeradores.TipoDataRetorno.FinalMes, dadosBase.DataReferencia.AddMonths(1))
             End Try
 
             ' Runs on every path, so the cutoff, the fallback and the current-moment value all go

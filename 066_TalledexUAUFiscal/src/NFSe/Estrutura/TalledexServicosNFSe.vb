@@ -291,7 +291,7 @@ Namespace NFSe.Estrutura
                     ' verification code. It is reduced with ApenasNumeros first, and that reduced
                     ' value is also what gets stored below.
                     If Informacoes.ChaveNFSeNacionalSpecified Then
-                        Informacoes.ChaveNFSeNacional = Informacoes.ChaveNFSeNacional.ApenasNumeros
+                        Informacoes.ChaveNFSeNacional = NumberHelpers.ApenasNumeros(Informacoes.ChaveNFSeNacional)
 
                         Mensagens.MensagemObservacaoAdd("Chave nacional: " & Informacoes.ChaveNFSeNacional)
                     Else

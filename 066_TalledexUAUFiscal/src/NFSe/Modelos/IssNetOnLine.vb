@@ -141,7 +141,7 @@ Namespace NFSe.Modelos
 
         Protected Overrides ReadOnly Property ArquivoXSLTMunicipio() As String
             Get
-                Return Estrutura.NFSeArquivos.IssNetOnLine
+                Return NFSeArquivos.IssNetOnLine
             End Get
         End Property
 

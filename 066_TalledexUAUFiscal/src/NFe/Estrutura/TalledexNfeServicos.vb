@@ -1966,7 +1966,7 @@ Namespace NFe.Estrutura
             Try
                 Dim Serializar As New Comp.Utilitarios.Web.XML.XMLSerializador
 
-                Call Serializar.NameSpaceSerializarAdd(NomeNameSpace)
+                Call Serializar.NameSpaceSerializarAdd(NomeNameSpace, "")
 
                 ' The document is late-bound through Object until it is cast back on return.
                 Dim XmlDoc As Object = New XmlDocument()
