@@ -184,7 +184,7 @@ Partial Public Class GerAnexo
                             .UsrLogin_Com = String.Empty
                             .CodGrupo_Com = usrGrp
                         End If
-                    Case TipoComentario.Publica, TipoComentario.Interna
+                    Case Else
                         .UsrLogin_Com = "Todos"
                         .CodGrupo_Com = "Todos"
                 End Select

@@ -39,6 +39,12 @@ Partial Public Class GerAnexo
     Public Enum TipoSelecaoComentario
         Usuario = 0
         Grupo = 1
+        Nenhum = 2
+        Somente_Este_Item = 3
+        Sistema = 4
+        SelecionadoUsuario = 5
+        Manual = 6
+        PorLicenca = 7
     End Enum
 
 
@@ -46,6 +52,18 @@ Partial Public Class GerAnexo
         Publica = 0
         Privada = 1
         Interna = 2
+        Exibe_Html = 3
+        AlertaAprovacao = 4
+        Tarefa = 5
+        Venda = 6
+        CampanhaDesconto = 7
+        Evento = 8
+        Observacao_Sistema = 9
+        MGS_ANX_COMENTARIO_PARCELA_REMESSA = 10
+        Obra = 11
+        Manutencao = 12
+        TituloProcesso = 13
+        Automatico = 14
     End Enum
 
     Public Enum TipoAtualizacaoAnexo

@@ -124,6 +124,48 @@ Partial Public Class GerConfiguracoesUAU
     End Sub
 
     ''' <summary>
+    ''' Grava a configuração geral como GravarConfigGerais e indica em alterou se o valor gravado
+    ''' mudou (ou se a configuração não existia). Retorna True quando a gravação terminou.
+    ''' </summary>
+    Public Function GravarConfigGerais(ByVal item As String, ByVal configuracao As String, ByVal valor As String, ByRef alterou As Boolean, Optional ByVal blnTransacao As Boolean = True) As Boolean
+        Dim parametros As New ListDictionary
+        parametros.Add(Parametro("@Item_cfg", SqlDbType.VarChar, 20), item)
+        parametros.Add(Parametro("@Configuracao_cfg", SqlDbType.VarChar, 50), configuracao)
+        Dim dao As New SqlClientEntity
+        Dim rs As UAUADODB.Recordset = dao.ExecuteSql("SELECT Valor_cfg FROM ConfigGerais WHERE Item_cfg = @Item_cfg AND Configuracao_cfg = @Configuracao_cfg", parametros)
+        alterou = rs Is Nothing OrElse rs.EOF OrElse (rs.Fields(0).Value & "") <> (valor & "")
+        If alterou Then
+            GravarConfigGerais(item, configuracao, valor, blnTransacao)
+        End If
+        Return True
+    End Function
+
+    ''' <summary>
+    ''' The captions of the module: the first is its name as shown to the user.
+    ''' </summary>
+    Public Function RetornaCaptionModulo(ByVal modulo As EnumModulos) As List(Of String)
+        Dim captions As New List(Of String)
+        Select Case modulo
+            Case EnumModulos.SUPRIMENTOS : captions.Add("Suprimentos")
+            Case EnumModulos.CRM : captions.Add("CRM")
+            Case EnumModulos.FINANCEIRO : captions.Add("Financeiro")
+            Case EnumModulos.FISCAL : captions.Add("Fiscal")
+            Case EnumModulos.FOLHA : captions.Add("Folha")
+            Case EnumModulos.NEWORCA : captions.Add("Orçamento")
+            Case EnumModulos.OBRAS : captions.Add("Obras")
+            Case EnumModulos.PATRIMONIO : captions.Add("Patrimônio")
+            Case EnumModulos.SEGURANÇA : captions.Add("Segurança")
+            Case EnumModulos.SGQ : captions.Add("SGQ")
+            Case EnumModulos.SHOPPING : captions.Add("Shopping")
+            Case EnumModulos.VENDAS : captions.Add("Vendas")
+            Case EnumModulos.VIABILIDADE : captions.Add("Viabilidade")
+            Case EnumModulos.PROUAU : captions.Add("ProUAU")
+            Case Else : captions.Add(modulo.ToString())
+        End Select
+        Return captions
+    End Function
+
+    ''' <summary>
     ''' Indica se o CPF / CNPJ das pessoas é consistido no cadastro e na importação
     ''' (WValidarCpfCnpj; sem a configuração, consiste).
     ''' </summary>
@@ -196,6 +238,48 @@ Partial Public Class GerConfiguracoesUAU
         parametros.Add(Parametro("@Configuracao_cfg", SqlDbType.VarChar, 50), configuracao)
         Return ConsultarValor("SELECT Valor_cfg FROM ConfigEmpresas WHERE CodEmp_cfg = @CodEmp_cfg AND Tipo_cfg = 0 AND CodTipo_cfg = 0 AND Configuracao_cfg = @Configuracao_cfg", parametros, valorPadrao & "")
     End Function
+
+    ''' <summary>
+    ''' Inclui a configuração da empresa, ou altera o valor da que já existe.
+    ''' </summary>
+    Public Sub GravarConfigEmpresas(ByVal empresa As Short, ByVal tipo As Byte, ByVal codTipo As Short, ByVal configuracao As String, ByVal valor As String, Optional ByVal blnTransacao As Boolean = True)
+        Dim parametros As ListDictionary = ParametrosConfigEmpresas(empresa, tipo, codTipo, configuracao)
+        parametros.Add(Parametro("@Valor_cfg", SqlDbType.VarChar, 255), valor)
+
+        Dim sql As New StringBuilder
+        sql.Append("IF EXISTS (SELECT 1 FROM ConfigEmpresas WHERE CodEmp_cfg = @CodEmp_cfg AND Tipo_cfg = @Tipo_cfg AND CodTipo_cfg = @CodTipo_cfg AND Configuracao_cfg = @Configuracao_cfg) ")
+        sql.Append("UPDATE ConfigEmpresas SET Valor_cfg = @Valor_cfg WHERE CodEmp_cfg = @CodEmp_cfg AND Tipo_cfg = @Tipo_cfg AND CodTipo_cfg = @CodTipo_cfg AND Configuracao_cfg = @Configuracao_cfg ")
+        sql.Append("ELSE INSERT INTO ConfigEmpresas (CodEmp_cfg, Tipo_cfg, CodTipo_cfg, Configuracao_cfg, Valor_cfg) VALUES (@CodEmp_cfg, @Tipo_cfg, @CodTipo_cfg, @Configuracao_cfg, @Valor_cfg)")
+        ExecutarConfigEmpresas(sql.ToString(), parametros, blnTransacao)
+    End Sub
+
+    ''' <summary>
+    ''' Exclui a configuração da empresa, se existir.
+    ''' </summary>
+    Public Sub ExcluirConfigEmpresas(ByVal empresa As Short, ByVal tipo As Byte, ByVal codTipo As Short, ByVal configuracao As String, Optional ByVal blnTransacao As Boolean = True)
+        ExecutarConfigEmpresas("DELETE FROM ConfigEmpresas WHERE CodEmp_cfg = @CodEmp_cfg AND Tipo_cfg = @Tipo_cfg AND CodTipo_cfg = @CodTipo_cfg AND Configuracao_cfg = @Configuracao_cfg", ParametrosConfigEmpresas(empresa, tipo, codTipo, configuracao), blnTransacao)
+    End Sub
+
+    Private Shared Function ParametrosConfigEmpresas(ByVal empresa As Short, ByVal tipo As Byte, ByVal codTipo As Short, ByVal configuracao As String) As ListDictionary
+        Dim parametros As New ListDictionary
+        parametros.Add(Parametro("@CodEmp_cfg", SqlDbType.SmallInt, 0), empresa)
+        parametros.Add(Parametro("@Tipo_cfg", SqlDbType.TinyInt, 0), tipo)
+        parametros.Add(Parametro("@CodTipo_cfg", SqlDbType.SmallInt, 0), codTipo)
+        parametros.Add(Parametro("@Configuracao_cfg", SqlDbType.VarChar, 50), configuracao)
+        Return parametros
+    End Function
+
+    Private Shared Sub ExecutarConfigEmpresas(ByVal sql As String, ByVal parametros As ListDictionary, ByVal blnTransacao As Boolean)
+        If blnTransacao Then TransactionMgr.ThreadTransactionMgr().BeginTransaction()
+        Try
+            Dim dao As New SqlClientEntity
+            dao.ExecuteSql(sql, parametros)
+            If blnTransacao Then TransactionMgr.ThreadTransactionMgr().CommitTransaction()
+        Catch ex As Exception
+            If blnTransacao Then TransactionMgr.ThreadTransactionMgr().RollbackTransaction()
+            Throw
+        End Try
+    End Sub
 
 #End Region
 

@@ -34,21 +34,34 @@ Public Class GerContratos
     End Enum
 
     ''' <summary>
-    ''' Which decimal places ObterCasasDecimaisDoContrato returns: 0 the general configuration, 1
-    ''' the contract's own (CasaDecQtde_Cont, CasaDecPreco_Cont).
+    ''' Which decimal places ObterCasasDecimaisDoContrato returns: 0 the general configuration, the
+    ''' others (the screens that ask) the contract's own (CasaDecQtde_Cont, CasaDecPreco_Cont).
     ''' </summary>
     Public Enum TipoConfigCasasDecimais
         Geral = 0
         Contrato = 1
+        ContItem = 2
+        MEDS = 3
+        TipoMedicao = 4
+        Preco = 5
+        Aplicacao = 6
+        Quantidade = 7
+        ContPlan_Medicoes = 8
+        ContratosCadastrados = 9
+        Medicao = 10
+        OutrosPercentuais = 11
+        Valor = 12
+        intConfigCasasDecimaisDoContrato = 13
     End Enum
 
     ''' <summary>
-    ''' Decimal places of quantity and price. For Contrato, a column the contract leaves empty (or a
-    ''' contract that is not found) keeps the general value.
+    ''' Decimal places of quantity and price. For any kind but Geral (the contract's own screens),
+    ''' the contract's columns answer; a column the contract leaves empty (or a contract that is
+    ''' not found) keeps the general value.
     ''' </summary>
     Public Function ObterCasasDecimaisDoContrato(ByVal tipoConfig As TipoConfigCasasDecimais, ByVal empresa As Short, ByVal contrato As Integer) As CasaDecimal
         Dim casaDecimal As CasaDecimal = New GerConfiguracoesUAU().ObterConfiguracaoDeCasasDecimais()
-        If tipoConfig <> TipoConfigCasasDecimais.Contrato Then Return casaDecimal
+        If tipoConfig = TipoConfigCasasDecimais.Geral Then Return casaDecimal
 
         Dim objContratos As Contratos = ConsultarContratoPorChave(empresa, contrato)
         If objContratos.RowCount > 0 Then

@@ -932,4 +932,100 @@ Public Class GerPlanejamento
         Return itens
     End Function
 
+#Region " Histórico de alteração da SI "
+
+    ''' <summary>
+    ''' A planned input (or, with insumo "", every input of the service) whose SI changes: the SI
+    ''' value before the change is read when it is added to the list.
+    ''' </summary>
+    Private Class PLAlterado
+        Public Empresa As Short
+        Public Obra As String
+        Public Produto As Integer
+        Public Contrato As Integer
+        Public Item As String
+        Public Servico As String
+        Public Insumo As String
+        Public Mes As Date
+        Public ValorAnterior As Double
+        Public Tipo As EnumTipoAlteracaoPlanejamento
+        Public ValorSiAnterior As Double
+    End Class
+
+    Private ReadOnly _listaPLAlterado As New List(Of PLAlterado)
+
+    ''' <summary>
+    ''' The SI value of the planned input in the month: the quantity for inputs planned by quantity
+    ''' (G1G2_ins = 1), else the cost.
+    ''' </summary>
+    Private Function ConsultarValorSi(ByVal pl As PLAlterado) As Double
+        Dim parametros As New System.Collections.Specialized.ListDictionary
+        parametros.Add(UAUADODBUtil.CriaADODBAParameter("@Empresa", SqlDbType.SmallInt, 0), pl.Empresa)
+        parametros.Add(UAUADODBUtil.CriaADODBAParameter("@Obra", SqlDbType.VarChar, 5), pl.Obra)
+        parametros.Add(UAUADODBUtil.CriaADODBAParameter("@Prod", SqlDbType.Int, 0), pl.Produto)
+        parametros.Add(UAUADODBUtil.CriaADODBAParameter("@Contrato", SqlDbType.Int, 0), pl.Contrato)
+        parametros.Add(UAUADODBUtil.CriaADODBAParameter("@Item", SqlDbType.VarChar, 50), pl.Item)
+        parametros.Add(UAUADODBUtil.CriaADODBAParameter("@Comp", SqlDbType.VarChar, 50), pl.Servico)
+        parametros.Add(UAUADODBUtil.CriaADODBAParameter("@Ins", SqlDbType.VarChar, 50), pl.Insumo)
+        parametros.Add(UAUADODBUtil.CriaADODBAParameter("@Mes", SqlDbType.DateTime, 0), pl.Mes)
+        Dim rs As UAUADODB.Recordset = New SqlClientEntity().ExecuteSql(
+            "SELECT ISNULL(SUM(CASE WHEN Insumos.G1G2_ins = 1 THEN SiPend.Qdade_si ELSE SiPend.Qdade_si * SiPend.Preco_si END), 0) " &
+            "FROM SiPend INNER JOIN Insumos ON Insumos.Cod_ins = SiPend.Ins_si " &
+            "WHERE SiPend.Empresa_si = @Empresa AND SiPend.Obra_si = @Obra AND SiPend.Prod_si = @Prod AND SiPend.Contrato_si = @Contrato " &
+            "AND SiPend.Item_si = @Item AND SiPend.Comp_si = @Comp AND (@Ins = '' OR SiPend.Ins_si = @Ins) AND SiPend.PlMes_si = @Mes", parametros)
+        If rs Is Nothing OrElse rs.EOF Then Return 0
+        Return MetodosGerais.Dbl(rs.Fields(0).Value)
+    End Function
+
+    ''' <summary>
+    ''' Adds the planned input to the list of changed plans: valorAnterior is its value before the
+    ''' change of the kind tipo; its SI value is read now. GravarHistoricoAlteracaoSIPorLista writes
+    ''' the history once the SI has been generated again.
+    ''' </summary>
+    Public Sub AddListaPLAlterado(ByVal empresa As Short, ByVal obra As String, ByVal produto As Integer, ByVal contrato As Integer, ByVal item As String,
+                                  ByVal servico As String, ByVal insumo As String, ByVal mes As Date, ByVal valorAnterior As Double, ByVal tipo As EnumTipoAlteracaoPlanejamento)
+        Dim pl As New PLAlterado With {.Empresa = empresa, .Obra = obra, .Produto = produto, .Contrato = contrato, .Item = item,
+                                       .Servico = servico, .Insumo = insumo & "", .Mes = mes, .ValorAnterior = valorAnterior, .Tipo = tipo}
+        pl.ValorSiAnterior = ConsultarValorSi(pl)
+        _listaPLAlterado.Add(pl)
+    End Sub
+
+    ''' <summary>
+    ''' Writes a HistoricoAlteracaoSI row for each plan of the list (SI value before and now, the
+    ''' value changed, the origin and the planning approval item numIsap), then empties the list.
+    ''' </summary>
+    Public Sub GravarHistoricoAlteracaoSIPorLista(ByVal origem As OrigemAlteracaoSI, Optional ByVal numIsap As Integer = 0)
+        Dim sql As String =
+            "INSERT INTO HistoricoAlteracaoSI (Empresa_hsi, Obra_hsi, Prod_hsi, Contrato_hsi, Item_hsi, Comp_hsi, Ins_hsi, Mes_hsi, Num_hsi, DataAlt_hsi, " &
+            "ValorSiAnt_hsi, ValorSiAtual_hsi, UsrAlt_hsi, Origem_hsi, QtdeServAnt_hsi, CoefAnt_hsi, PrecoAnt_hsi, ProdEqAnt_hsi, NumIsap_hsi) " &
+            "SELECT @Empresa, @Obra, @Prod, @Contrato, @Item, @Comp, @Ins, @Mes, ISNULL(MAX(Num_hsi), 0) + 1, GETDATE(), " &
+            "@ValorSiAnt, @ValorSiAtual, @Usuario, @Origem, @QtdeServAnt, @CoefAnt, @PrecoAnt, @ProdEqAnt, @NumIsap " &
+            "FROM HistoricoAlteracaoSI WHERE Empresa_hsi = @Empresa AND Obra_hsi = @Obra AND Prod_hsi = @Prod AND Contrato_hsi = @Contrato " &
+            "AND Item_hsi = @Item AND Comp_hsi = @Comp AND Ins_hsi = @Ins AND Mes_hsi = @Mes"
+        For Each pl As PLAlterado In _listaPLAlterado
+            Dim parametros As New System.Collections.Specialized.ListDictionary
+            parametros.Add(UAUADODBUtil.CriaADODBAParameter("@Empresa", SqlDbType.SmallInt, 0), pl.Empresa)
+            parametros.Add(UAUADODBUtil.CriaADODBAParameter("@Obra", SqlDbType.VarChar, 5), pl.Obra)
+            parametros.Add(UAUADODBUtil.CriaADODBAParameter("@Prod", SqlDbType.Int, 0), pl.Produto)
+            parametros.Add(UAUADODBUtil.CriaADODBAParameter("@Contrato", SqlDbType.Int, 0), pl.Contrato)
+            parametros.Add(UAUADODBUtil.CriaADODBAParameter("@Item", SqlDbType.VarChar, 50), pl.Item)
+            parametros.Add(UAUADODBUtil.CriaADODBAParameter("@Comp", SqlDbType.VarChar, 50), pl.Servico)
+            parametros.Add(UAUADODBUtil.CriaADODBAParameter("@Ins", SqlDbType.VarChar, 50), pl.Insumo)
+            parametros.Add(UAUADODBUtil.CriaADODBAParameter("@Mes", SqlDbType.DateTime, 0), pl.Mes)
+            parametros.Add(UAUADODBUtil.CriaADODBAParameter("@ValorSiAnt", SqlDbType.Float, 0), pl.ValorSiAnterior)
+            parametros.Add(UAUADODBUtil.CriaADODBAParameter("@ValorSiAtual", SqlDbType.Float, 0), ConsultarValorSi(pl))
+            parametros.Add(UAUADODBUtil.CriaADODBAParameter("@Usuario", SqlDbType.VarChar, 8), ContextoSeguranca.UsuarioUAU & "")
+            parametros.Add(UAUADODBUtil.CriaADODBAParameter("@Origem", SqlDbType.TinyInt, 0), CByte(origem))
+            parametros.Add(UAUADODBUtil.CriaADODBAParameter("@QtdeServAnt", SqlDbType.Float, 0), If(pl.Tipo = EnumTipoAlteracaoPlanejamento.QdadePlanejada, pl.ValorAnterior, 0))
+            parametros.Add(UAUADODBUtil.CriaADODBAParameter("@CoefAnt", SqlDbType.Float, 0), If(pl.Tipo = EnumTipoAlteracaoPlanejamento.Coeficiente, pl.ValorAnterior, 0))
+            parametros.Add(UAUADODBUtil.CriaADODBAParameter("@PrecoAnt", SqlDbType.Float, 0), If(pl.Tipo = EnumTipoAlteracaoPlanejamento.QdadePlanejada OrElse pl.Tipo = EnumTipoAlteracaoPlanejamento.Coeficiente OrElse pl.Tipo = EnumTipoAlteracaoPlanejamento.ProducaoEquipe, 0, pl.ValorAnterior))
+            parametros.Add(UAUADODBUtil.CriaADODBAParameter("@ProdEqAnt", SqlDbType.Int, 0), If(pl.Tipo = EnumTipoAlteracaoPlanejamento.ProducaoEquipe, CInt(pl.ValorAnterior), 0))
+            parametros.Add(UAUADODBUtil.CriaADODBAParameter("@NumIsap", SqlDbType.Int, 0), numIsap)
+            Call New SqlClientEntity().ExecuteSql(sql, parametros)
+        Next
+        _listaPLAlterado.Clear()
+    End Sub
+
+#End Region
+
 End Class

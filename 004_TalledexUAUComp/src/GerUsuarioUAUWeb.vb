@@ -11,6 +11,7 @@ Public Class GerUsuarioUAUWeb
     Public Enum EnumLocalChamada
         UAU
         UAU_WEB
+        API
     End Enum
 
 #End Region
@@ -43,14 +44,14 @@ Public Class GerUsuarioUAUWeb
                 If (pessoas.RowCount) > 0 Then
 
                     ' UAU callers get the clashing person's code in the message, while UAU_WEB
-                    ' callers get a generic text that does not show another customer's code.
+                    ' and API callers get a generic text that does not show another customer's code.
                     Select Case localChamada
 
                         Case EnumLocalChamada.UAU
                             rex.Mensagem = "Login utilizado pelo cliente: " & pessoas.GetInfoData.Cod_pes & " - " & login
                             rex.Sucesso = False
 
-                        Case EnumLocalChamada.UAU_WEB
+                        Case EnumLocalChamada.UAU_WEB, EnumLocalChamada.API
                             rex.Mensagem = "O Login informado está sendo utilizado por outra pessoa"
                             rex.Sucesso = False
 
@@ -71,7 +72,7 @@ Public Class GerUsuarioUAUWeb
                             rex.Mensagem = "Login utilizado pelo cliente: " & usuarioPendente.GetInfoData.CodPes_upweb & " - " & login
                             rex.Sucesso = False
 
-                        Case EnumLocalChamada.UAU_WEB
+                        Case EnumLocalChamada.UAU_WEB, EnumLocalChamada.API
                             rex.Mensagem = "O Login informado está sendo utilizado por outra pessoa"
                             rex.Sucesso = False
 

@@ -110,11 +110,11 @@ Partial Public Class GerVenda
                 ' Parcelas and Tudo also include 10 and 11.
                 .Where.TipoMnt_vhist.Operator = DAL.WhereParameter.Operand.In_
                 Select Case (config.TipoValidacao)
-                    Case EnTipoValidacao.Contrato
+                    Case EnTipoValidacao.Contrato, EnTipoValidacao.None, EnTipoValidacao.RenegotiateContract
                         .Where.TipoMnt_vhist.Value = "7,8,9"
                     Case EnTipoValidacao.Parcelas
                         .Where.TipoMnt_vhist.Value = "7,8,9,10,11"
-                    Case EnTipoValidacao.Tudo
+                    Case EnTipoValidacao.Tudo, EnTipoValidacao.IncluirOuAtualizarParcelasContaTributo
                         .Where.TipoMnt_vhist.Value = "7,8,9,10,11"
                 End Select
                 .Query.Load()
@@ -123,7 +123,7 @@ Partial Public Class GerVenda
                 ' Outside the Parcelas loop only the current (first loaded) row is read, so its
                 ' type alone decides the result.
                 Select Case (config.TipoValidacao)
-                    Case EnTipoValidacao.Contrato
+                    Case EnTipoValidacao.Contrato, EnTipoValidacao.None, EnTipoValidacao.RenegotiateContract
                         If Not (.DefaultView.EOF) Then
                             If (config.IsGeraBoleto) AndAlso (.TipoMnt_vhist = 9) Then
                                 Return New VendaPendente(False, .TipoMnt_vhist)
@@ -205,7 +205,7 @@ Partial Public Class GerVenda
                         Else
                             Return New VendaPendente(False, 0)
                         End If
-                    Case EnTipoValidacao.Tudo
+                    Case EnTipoValidacao.Tudo, EnTipoValidacao.IncluirOuAtualizarParcelasContaTributo
                         If Not (.DefaultView.EOF) Then
                             ' In Tudo mode boleto generation may go ahead while the first pending
                             ' row is type 9 or 11.

@@ -3277,4 +3277,47 @@ WHERE  class = 1
 
 #End Region
 
+#Region " Valores de linhas (Info) "
+
+    ''' <summary>
+    ''' The user the system's own work is recorded under (as the callers of GerarSILista("ROOT", …)).
+    ''' </summary>
+    Public Const KeySistema As String = "ROOT"
+
+    ''' <summary>
+    ''' The kinds of payment process a consultation covers: the normal ones, the ones of measurement
+    ''' bulletins, or both.
+    ''' </summary>
+    Public Enum TipoConsultaProcesso
+        Ambos = 0
+        Normal = 1
+        Medicao = 2
+    End Enum
+
+    ''' <summary>
+    ''' The text of a column's value; "" for Nothing or DBNull.
+    ''' </summary>
+    Public Shared Function RInfoStr(ByVal valor As Object) As String
+        If valor Is Nothing OrElse IsDBNull(valor) Then Return ""
+        Return valor.ToString()
+    End Function
+
+    ''' <summary>
+    ''' The date of a column's value; an empty date (Nothing) for Nothing, DBNull or a value that is no date.
+    ''' </summary>
+    Public Shared Function RInfoData(ByVal valor As Object) As Date
+        If valor Is Nothing OrElse IsDBNull(valor) OrElse Not IsDate(valor) Then Return Nothing
+        Return CDate(valor)
+    End Function
+
+    ''' <summary>
+    ''' The Boolean of a column's value (a bit, a number or "True"/"False"); False for Nothing or DBNull.
+    ''' </summary>
+    Public Shared Function RInfoBoo(ByVal valor As Object) As Boolean
+        If valor Is Nothing OrElse IsDBNull(valor) OrElse valor.ToString() = "" Then Return False
+        Return CBool(valor)
+    End Function
+
+#End Region
+
 End Class

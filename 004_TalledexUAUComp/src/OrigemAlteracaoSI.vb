@@ -115,4 +115,18 @@ Public Enum OrigemAlteracaoSI
     ''Acrescentando a origem Acrescentar parcela processamento
     AcrescParcProc = 29
     '10.6.0.197 - GP - #71.724 - fim'
+    ProjecaoSi = 30
+    Ficha = 31
+    ItemAprovacao = 32
+    GeracaoRealFolhadePagamento = 33
+    GeracaoRealFolhadePagamentoTransferenciaCusto = 34
+    ComposicaoReal = 35
+    FechamentoMes = 36
+    MODULO_FECHAMENTO = 37
+    Planejamento = 38
+    ManutencaoSI = 39
+    Sistema = 40
+    ProcessoPagamento = 41
+    AdequacaoContratoAPI = 42
+    SUPRIMENTOS = 43
 End Enum

@@ -382,7 +382,7 @@ Public Class CancelarEntrega
 
                     If processo.tipoProcesso = TipoProcesso.Patrimonio Then
                         _EventosAcoesValue.onExecutarAcao("Cancelando a entrega dos processos selecionados. - Atualizando o status do patrimônio - Processo: " & processo.processo, 9)
-                        If Not gerAcompEntrega.AtualizarStatusPatrimonio(processo.empresa, processo.obra, processo.processo) Then
+                        If Not gerAcompEntrega.AtualizarStatusPatrimonio(processo.empresa, processo.obra, processo.processo, 0) Then
                             resultadoExecucao.Sucesso = False
                             resultadoExecucao.Mensagem = "Houve uma instabilidade ao cancelar entrega (atualizar status do patrimônio)." & vbCrLf & vbCrLf & "Por favor, tente cancelar a entrega novamente!"
                             trans.RollbackTransaction()
@@ -551,7 +551,7 @@ Public Class CancelarEntrega
                 End If
 
                 ' Reduces the entry record by the same quantity that was removed from stock.
-                If Not gerAcompEntrega.AtualizarQuantidadeEntrada(processo.empresa, processo.obra, processo.processo, processo.insumo, processo.quantidadeCancelar) Then
+                If Not gerAcompEntrega.AtualizarQuantidadeEntrada(processo.empresa, processo.obra, processo.processo, processo.insumo, processo.quantidadeCancelar, TipoEntrega.CancelamentoSaldo) Then
                     resultadoExecucao.Sucesso = False
                     resultadoExecucao.Mensagem = "Houve uma instabilidade ao cancelar entrega (atualizar registro em entrada)." & vbCrLf & vbCrLf & "Por favor, tente cancelar a entrega novamente!"
                     trans.RollbackTransaction()

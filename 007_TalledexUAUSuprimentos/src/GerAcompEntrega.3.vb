@@ -83,7 +83,7 @@ Partial Public Class GerAcompEntrega
                 itensPreAcomEnt.ConsultarItensPreEntrega(preEntrega.Num_pae)
 
                 While Not itensPreAcomEnt.DefaultView.EOF
-                    indexItemProc = itens.listaItens.FindIndex(Function(x) x.ItensProcesso.CodInsProc_Item = itensPreAcomEnt.CodInsProc_ipae)
+                    indexItemProc = itens.listaItens.FindIndex(Function(x) x.ItensProcesso.CodInsProc_Item = itensPreAcomEnt.CodItemProc_ipae)
                     If indexItemProc <> -1 Then
                         If itens.listaItens(indexItemProc).quantidadeAcompanhada <> itensPreAcomEnt.QtdeProc_ipae Then
                             finalizouAcompanhamento = False

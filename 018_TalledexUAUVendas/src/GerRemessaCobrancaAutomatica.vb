@@ -177,7 +177,7 @@ Public Class GerRemessaCobrancaAutomatica
         Dim infoConfig As New ConfigCobrancaAuto
         Try
             ' Se o dia é o último do mês, considerar dia 31 também...CAso contrário, não funciona
-            If Day(Comp.MetodosGerais.RetornaInicioFimMes(Comp.Enumeradores.TipoDataRetorno.UltimoDiaMes, Date.Now)) = dia Then
+            If Day(Comp.MetodosGerais.RetornaInicioFimMes(Comp.Enumeradores.TipoDataRetorno.FinalMes, Date.Now)) = dia Then
                 Select Case dia
                     Case 28, 29, 30
                         infoConfig.Where.ExecutarTodoDia_cca.Operator = WhereParameter.Operand.In

@@ -572,7 +572,7 @@ Partial Public Class ApropriacaoDataPagamento
     ''' </summary>
     Private Function ConsultarDescontosAprop(ByVal codEmpresa As Integer, ByVal codObra As String, ByVal processo As Integer, ByVal Modo As Integer, ByVal parcela As Integer) As Double
         Try
-            Dim list = _ListaAcrescDesc.Where(Function(x) x.Empresa_acd = codEmpresa AndAlso x.Obra_acd = codObra AndAlso x.NumProc_acd = processo AndAlso x.Modo_acd = Modo AndAlso x.Parcela_acd = parcela AndAlso x.Tipo_acd = 1).ToList
+            Dim list = _ListaAcrescDesc.Where(Function(x) x.Empresa_acd = codEmpresa AndAlso x.Obra_acd = codObra AndAlso x.NumProc_acd = processo AndAlso x.Modo_acd = Modo AndAlso x.NumParc_acd = parcela AndAlso x.Tipo_acd = 1).ToList
             Return list.Sum(Function(x) x.Valor_acd)
         Catch
             Throw

@@ -479,7 +479,7 @@ Public Class AtualizacaoComposicoesEmLote
 
             EventosAcoesValue.onExecutarAcao("Gravando dados da importação da planilha de atualização de serviços para acordo corporativo...", linha, listCompsAC.Count)
 
-            For Each comp In listCompsAC
+            For Each comp As DTOAcordoCorporativoInsServUF In listCompsAC
                 ' Skips the blank rows that validation let through. They still advance the
                 ' counter.
                 If Trim(comp.Codigo) = "" OrElse Trim(comp.UF) = "" OrElse IsNothing(comp.EmAcordo) Then

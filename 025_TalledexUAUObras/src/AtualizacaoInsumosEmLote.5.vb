@@ -42,7 +42,7 @@ Partial Public Class AtualizacaoInsumosEmLote
             _dtInsumoGeral.Clear()
 
             Using _permissoes As New GerPermissoes
-                Dim _validacaoPermissao As Comp.Seguranca.ValidadePermissao = _permissoes.UsuarioPossuiPermissao(usuario, "OBINSGER", EnumPermissaoUAU.Alterar)
+                Dim _validacaoPermissao As Comp.Seguranca.ValidadePermissao = _permissoes.UsuarioPossuiPermissao(usuario, "OBINSGER", EnumPermissaoUAU.Alteracao)
 
                 If Not _validacaoPermissao.TemPermissao Then
                     _resultado.Mensagem = _validacaoPermissao.MensValidacao.ToString

@@ -64,7 +64,7 @@ Partial Public Class ExportacaoOrcamento
             ' Appends, so running this twice on the same planilha list duplicates its inputs; each
             ' planilha gets only the inputs whose item equals its item text, sorted by TIns_cio.
             For Each objPlanilha As Classes.Planilha In _listaPlanilha
-                objPlanilha.listCInsOrcaExportacao.AddRange(_listCInsOrcaExportacao.FindAll(Function(x) x.item = objPlanilha.item.ToString()).OrderBy(Function(x) x.CInsOrca.TIns_cio).ToList())
+                objPlanilha.listCInsOrcaExportacao.AddRange(_listCInsOrcaExportacao.FindAll(Function(x) x.item = objPlanilha.Item_pla.ToString()).OrderBy(Function(x) x.CInsOrca.TIns_cio).ToList())
             Next
 
             'Carrega os códigos únicos de compins

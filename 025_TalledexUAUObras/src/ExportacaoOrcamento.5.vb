@@ -126,7 +126,7 @@ Partial Public Class ExportacaoOrcamento
         Dim resultadoExecucao As New ResultadoExecucao()
         ' This object both fills the temp table and applies it. The currency and origin passed
         ' here tag the planning changes as budget-originated.
-        Dim adicionarParaZerarPlanejamentoForaDoCronograma As New EfetivarAprovacaoPlanejamento(Sistema.UAUInfra.ContextoSeguranca.UsuarioUAU, "R$", OrigemAlteracaoSI.Orcamento)
+        Dim adicionarParaZerarPlanejamentoForaDoCronograma As New EfetivarAprovacaoPlanejamento(Sistema.UAUInfra.ContextoSeguranca.UsuarioUAU, "R$", OrigemAlteracaoSI.ExportacaoParaPlanejamento)
         Dim planPreSincronizacao As New List(Of Planejamento)
         ' This filters the _listaPlanilha field rather than the listaPlanilha parameter. Only rows
         ' flagged SincronizadoComPlanejamento trigger the sync. When none are flagged, the method
@@ -245,7 +245,7 @@ Partial Public Class ExportacaoOrcamento
             adicionarParaZerarPlanejamentoForaDoCronograma.InserirDadosNaTabelaTemporaria(planPreSincronizacao)
 
             resultadoExecucao =
-                adicionarParaZerarPlanejamentoForaDoCronograma.AlterarPlanejamentoPelaTemp($"{listaPlanilha.First.Empresa_pla}|{listaPlanilha.First.Obra_pla}", "", listaPlanilha.First.Produto, OrigemAlteracaoSI.Orcamento)
+                adicionarParaZerarPlanejamentoForaDoCronograma.AlterarPlanejamentoPelaTemp($"{listaPlanilha.First.Empresa_pla}|{listaPlanilha.First.Obra_pla}", "", listaPlanilha.First.Produto, OrigemAlteracaoSI.ExportacaoParaPlanejamento)
 
             ' In a dry run the apply failure does not stop processing. Its critiques are kept, and
             ' the validation below still runs and adds its own.

@@ -223,7 +223,7 @@ Partial Public Class ExportacaoOrcamento
             End If
 
             If listaCompInsBackup.Count <> 0 Then
-                For Each comp In listaCompInsBackup
+                For Each comp As Planejamento In listaCompInsBackup
 
                     index = listaPLComCusto.FindIndex(Function(x) x.ServicoPL.planServ.Empresa_pls = comp.Empresa AndAlso
                                                           x.ServicoPL.planServ.Obra_pls = comp.Obra AndAlso
@@ -292,7 +292,7 @@ Partial Public Class ExportacaoOrcamento
                 ' The commands run and the history is written once, after the loop, as a single
                 ' batch.
                 comando.ExecutarComandos("CompIns")
-                gerPlanejamento.GravarHistoricoAlteracaoSIPorLista(OrigemAlteracaoSI.Orcamento, 0)
+                gerPlanejamento.GravarHistoricoAlteracaoSIPorLista(OrigemAlteracaoSI.ExportacaoParaPlanejamento, 0)
 
             End If
 

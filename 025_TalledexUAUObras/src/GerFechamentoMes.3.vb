@@ -274,7 +274,7 @@ Partial Public Class GerFechamentoMes
                 Return result
             End If
 
-            objGerPlanejamento.GravarHistoricoAlteracaoSIPorLista(origem:=OrigemAlteracaoSI.EstoqueInsumo)
+            objGerPlanejamento.GravarHistoricoAlteracaoSIPorLista(origem:=OrigemAlteracaoSI.TransfPlanEstoqueNaoAplicOuNaoAcompFechamentoMes)
 
             result.Sucesso = True
             result.LimparMensagem()

@@ -1572,7 +1572,7 @@ Public Class GerMedicaoCOM
                 End If
 
                 Using _gerPermissao As New Comp.GerPermissoes
-                    If Not _gerPermissao.UsuarioPossuiPermissao(usuario, empresa, obra, "OBMEDCONT", Comp.EnumPermissaoUAU.Excluir).TemPermissao Then
+                    If Not _gerPermissao.UsuarioPossuiPermissao(usuario, empresa, obra, "OBMEDCONT", Comp.EnumPermissaoUAU.Exclusao).TemPermissao Then
                         result.AddMensagem("Usuário " & UCase(usuario) & " sem permissão para exclusão neste programa, verifique.")
                         result.Sucesso = False
                         Return result

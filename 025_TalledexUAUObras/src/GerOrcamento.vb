@@ -10,6 +10,15 @@ Imports System.Collections.Specialized
 Public Class GerOrcamento
 
     ''' <summary>
+    ''' Kind of a budget sheet line: an item (a grouping line) or a service; ambos takes both.
+    ''' </summary>
+    Public Enum enTpItem
+        item = 0
+        servico = 1
+        ambos = 2
+    End Enum
+
+    ''' <summary>
     ''' True when the budget has an approval that was not deleted (OrcamentoAprov with UsrDel_OrcAp
     ''' empty).
     ''' </summary>
@@ -67,6 +76,283 @@ Public Class GerOrcamento
             End If
 
             Return resultado
+        Catch ex As Exception
+            Throw
+        End Try
+    End Function
+
+    ''' <summary>
+    ''' The budget by its key (Orcamento), empty when there is none.
+    ''' </summary>
+    Public Function ConsultarOrcamentoPorChave(ByVal numOrcamento As Integer, ByVal empresa As Integer, ByVal codObra As String) As Orcamento
+        Dim orcamento As New Orcamento
+
+        Try
+            With orcamento
+                .Where.Empresa_orc.Value = empresa
+                .Where.Obra_orc.Value = codObra
+                .Where.Cod_orc.Value = numOrcamento
+                .Query.Load()
+            End With
+
+            Return orcamento
+        Catch ex As Exception
+            Throw
+        End Try
+    End Function
+
+    ''' <summary>
+    ''' The budget of the work that is kept under physical/financial control (ControleFisico_orc),
+    ''' Nothing when the work has none.
+    ''' </summary>
+    Public Function ConsultarOrcamentoComControleFisicoPorObra(ByVal empresa As Integer, ByVal codObra As String) As OrcamentoInfo
+        Dim orcamento As New Orcamento
+
+        Try
+            With orcamento
+                .Where.Empresa_orc.Value = empresa
+                .Where.Obra_orc.Value = codObra
+                .Where.ControleFisico_orc.Value = True
+                .Query.Load()
+            End With
+
+            If orcamento.RowCount = 0 Then
+                Return Nothing
+            End If
+
+            Return orcamento.GetInfoData()
+        Catch ex As Exception
+            Throw
+        End Try
+    End Function
+
+    ''' <summary>
+    ''' The budget sheet line (Planilha) of one service in one item.
+    ''' </summary>
+    Public Function ConsultarPlanilhaPorChave(ByVal empresa As Integer, ByVal item As String, ByVal numOrcamento As Integer, ByVal codObra As String, ByVal servico As String) As UAU.Repositorio.Planilha
+        Dim planilha As New UAU.Repositorio.Planilha
+
+        Try
+            With planilha
+                .Where.Empresa_pla.Value = empresa
+                .Where.Obra_pla.Value = codObra
+                .Where.NumOrca_pla.Value = numOrcamento
+                .Where.Item_pla.Value = item
+                .Where.Serv_pla.Value = servico
+                .Query.Load()
+            End With
+
+            Return planilha
+        Catch ex As Exception
+            Throw
+        End Try
+    End Function
+
+    ''' <summary>
+    ''' The budget sheet lines of a service; an empty item takes the service in every item.
+    ''' </summary>
+    Public Function ConsultarPlanilhaChave(ByVal empresa As Integer, ByVal codObra As String, ByVal numOrcamento As Integer, ByVal servico As String, ByVal item As String) As UAU.Repositorio.Planilha
+        Dim planilha As New UAU.Repositorio.Planilha
+
+        Try
+            With planilha
+                .Where.Empresa_pla.Value = empresa
+                .Where.Obra_pla.Value = codObra
+                .Where.NumOrca_pla.Value = numOrcamento
+                .Where.Serv_pla.Value = servico
+                If Not String.IsNullOrEmpty(item) Then
+                    .Where.Item_pla.Value = item
+                End If
+                .Query.Load()
+            End With
+
+            Return planilha
+        Catch ex As Exception
+            Throw
+        End Try
+    End Function
+
+    ''' <summary>
+    ''' The schedule distribution (PlanilhaCronograma) of a service of an item in one period.
+    ''' </summary>
+    Public Function ConsultarPlanilhaCronogramaPorChave(ByVal empresa As Integer, ByVal item As String, ByVal numOrcamento As Integer, ByVal codObra As String, ByVal periodo As Date, ByVal servico As String) As PlanilhaCronograma
+        Dim cronograma As New PlanilhaCronograma
+
+        Try
+            With cronograma
+                .Where.Empresa_plm.Value = empresa
+                .Where.Obra_plm.Value = codObra
+                .Where.NumOrca_plm.Value = numOrcamento
+                .Where.Item_plm.Value = item
+                .Where.Serv_plm.Value = servico
+                .Where.Periodo_plm.Value = periodo
+                .Query.Load()
+            End With
+
+            Return cronograma
+        Catch ex As Exception
+            Throw
+        End Try
+    End Function
+
+    ''' <summary>
+    ''' The quantity already followed up (PlanilhaAcServico) for a service of an item in one period.
+    ''' </summary>
+    Public Function ConsultarQtdeAcompOrcaPorPeriodo(ByVal empresa As Integer, ByVal codObra As String, ByVal numOrcamento As Integer, ByVal servico As String, ByVal item As String, ByVal periodo As Date) As Double
+        Dim entity As New SqlClientEntity
+        Dim params As New ListDictionary
+
+        Try
+            params.Add("@Empresa", empresa)
+            params.Add("@Obra", codObra)
+            params.Add("@NumOrc", numOrcamento)
+            params.Add("@Serv", servico)
+            params.Add("@Item", item)
+            params.Add("@Periodo", periodo)
+            entity.LoadFromSql("SELECT ISNULL(SUM(Qtde_pas), 0) AS Qtde " &
+                               "FROM PlanilhaAcServico " &
+                               "WHERE Empresa_pas = @Empresa AND Obra_pas = @Obra AND NumOrca_pas = @NumOrc " &
+                               "AND Serv_pas = @Serv AND Item_pas = @Item AND Periodo_pas = @Periodo", params)
+
+            If entity.RowCount = 0 OrElse IsDBNull(entity.GetColumn("Qtde")) Then
+                Return 0
+            End If
+
+            Return CDbl(entity.GetColumn("Qtde"))
+        Catch ex As Exception
+            Throw
+        End Try
+    End Function
+
+    ''' <summary>
+    ''' The composition inputs (CInsOrca) of a budget by input, compared with the operator given,
+    ''' and by service when one is given.
+    ''' </summary>
+    Public Function ConsultarCInsOrca(ByVal empresa As Integer, ByVal codObra As String, ByVal numOrcamento As Integer, ByVal insumo As String, ByVal operador As WhereParameter.Operand, ByVal servico As String) As CInsOrca
+        Dim cInsOrca As New CInsOrca
+
+        Try
+            With cInsOrca
+                .Where.Empresa_cio.Value = empresa
+                .Where.Obra_cio.Value = codObra
+                .Where.NumOrca_cio.Value = numOrcamento
+                .Where.Ins_cio.Value = insumo
+                .Where.Ins_cio.Operator = operador
+                If Not String.IsNullOrEmpty(servico) Then
+                    .Where.Comp_cio.Value = servico
+                End If
+                .Query.Load()
+            End With
+
+            Return cInsOrca
+        Catch ex As Exception
+            Throw
+        End Try
+    End Function
+
+    ''' <summary>
+    ''' The compositions of the budget that already hold the input as a charge (Encargo_cio); empty
+    ''' when none does.
+    ''' </summary>
+    Public Function ValidarCInsOrcaEncargo(ByVal empresa As Integer, ByVal codObra As String, ByVal numOrcamento As Integer, ByVal insumo As String) As CInsOrca
+        Dim cInsOrca As New CInsOrca
+
+        Try
+            With cInsOrca
+                .Where.Empresa_cio.Value = empresa
+                .Where.Obra_cio.Value = codObra
+                .Where.NumOrca_cio.Value = numOrcamento
+                .Where.Ins_cio.Value = insumo
+                .Where.Encargo_cio.Value = 1
+                .Query.Load()
+            End With
+
+            Return cInsOrca
+        Catch ex As Exception
+            Throw
+        End Try
+    End Function
+
+    ''' <summary>
+    ''' Checks that the period falls in the months between the start (Dini_pla) and the end
+    ''' (Dfim_pla) of the service in the budget sheet.
+    ''' </summary>
+    Public Function ValidarPeriodoServicoOrcamento(ByVal empresa As Integer, ByVal codObra As String, ByVal numOrcamento As Integer, ByVal servico As String, ByVal item As String, ByVal periodo As Date) As ResultadoExecucao
+        Dim resultado As New ResultadoExecucao
+        Dim planilha As UAU.Repositorio.Planilha
+        Dim mes As New Date(periodo.Year, periodo.Month, 1)
+
+        Try
+            resultado.Sucesso = True
+            planilha = ConsultarPlanilhaPorChave(empresa, item, numOrcamento, codObra, servico)
+
+            If planilha.RowCount = 0 Then
+                resultado.Sucesso = False
+                resultado.Mensagem = "O serviço " & servico & " do item " & item & " não foi encontrado no orçamento."
+                Return resultado
+            End If
+
+            If Not planilha.IsColumnNull(UAU.Repositorio.Planilha.ColumnNames.Dini_pla) AndAlso
+               mes < New Date(planilha.Dini_pla.Year, planilha.Dini_pla.Month, 1) Then
+                resultado.Sucesso = False
+            End If
+
+            If Not planilha.IsColumnNull(UAU.Repositorio.Planilha.ColumnNames.Dfim_pla) AndAlso
+               mes > New Date(planilha.Dfim_pla.Year, planilha.Dfim_pla.Month, 1) Then
+                resultado.Sucesso = False
+            End If
+
+            If Not resultado.Sucesso Then
+                resultado.Mensagem = "O período " & periodo.ToString("MM/yyyy") & " está fora do período do serviço no orçamento."
+            End If
+
+            Return resultado
+        Catch ex As Exception
+            Throw
+        End Try
+    End Function
+
+    ''' <summary>
+    ''' The text of the synchronisation critiques (OrcaPlanPendenciaSinc with StatusPend_opps 1) of
+    ''' the budget sheet lines whose numbers (Num_pla) come comma-separated: one block per line,
+    ''' its item and service and then each critique.
+    ''' </summary>
+    Public Function RetornarCriticasSimulacaoSincOrcPlan(ByVal numerosPlanilha As String) As String
+        Dim entity As New SqlClientEntity
+        Dim params As New ListDictionary
+        Dim nomes As New List(Of String)
+        Dim stbLinhas As New System.Text.StringBuilder
+        Dim linhaAtual As Integer = -1
+
+        Try
+            For Each numero As String In numerosPlanilha.Split(","c)
+                If Not String.IsNullOrWhiteSpace(numero) Then
+                    nomes.Add("@NumPla" & nomes.Count)
+                    params.Add(nomes(nomes.Count - 1), CInt(numero.Trim))
+                End If
+            Next
+
+            If nomes.Count = 0 Then
+                Return ""
+            End If
+
+            entity.LoadFromSql("SELECT Num_pla, Item_pla, Serv_pla, Descr_pla, DescPendencia_opps " &
+                               "FROM OrcaPlanPendenciaSinc " &
+                               "INNER JOIN Planilha ON Num_pla = NumPla_opps " &
+                               "WHERE StatusPend_opps = 1 AND NumPla_opps IN (" & String.Join(", ", nomes) & ") " &
+                               "ORDER BY Item_pla, Serv_pla, Num_opps", params)
+
+            Do While entity.RowCount > 0 AndAlso Not entity.DefaultView.EOF
+                If CInt(entity.DefaultView.Fields("Num_pla").Value) <> linhaAtual Then
+                    linhaAtual = CInt(entity.DefaultView.Fields("Num_pla").Value)
+                    stbLinhas.AppendLine(String.Format("Item: {0} Serviço: {1} - {2}", entity.DefaultView.Fields("Item_pla").Value,
+                                                       entity.DefaultView.Fields("Serv_pla").Value, entity.DefaultView.Fields("Descr_pla").Value))
+                End If
+                stbLinhas.AppendLine(String.Format("    {0}", entity.DefaultView.Fields("DescPendencia_opps").Value))
+                entity.DefaultView.MoveNext()
+            Loop
+
+            Return stbLinhas.ToString
         Catch ex As Exception
             Throw
         End Try

@@ -282,7 +282,7 @@ Partial Public Class GerParametrizacoesGrupo
 
             resultadoInsercao = ValidarPermissaoPlanejamento(obra.Empresa_obr, obra.Cod_obr, usuario, "OBPLNOBR", EnumPermissaoUAU.Criar)
             ' Changing the control type needs a separate permission from creating rows.
-            resultadoAlteraTipoControle = ValidarPermissaoPlanejamento(obra.Empresa_obr, obra.Cod_obr, usuario, "OBCONTROLAPROVPL", EnumPermissaoUAU.Alterar)
+            resultadoAlteraTipoControle = ValidarPermissaoPlanejamento(obra.Empresa_obr, obra.Cod_obr, usuario, "OBCONTROLAPROVPL", EnumPermissaoUAU.Alteracao)
 
             For Each servico In listaServicosPlanPadrao
 

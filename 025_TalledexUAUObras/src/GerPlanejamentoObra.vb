@@ -243,7 +243,7 @@ Partial Public Class GerPlanejamentoObra
                     If Not Resultado.Sucesso Then
                         If Not _gerPermissoes.UsuarioPossuiPermissao(UAUInfra.ContextoSeguranca.UsuarioUAU,
                                                                  planTotalInfoReq.Empresa_plt, planTotalInfoReq.Obra_plt,
-                                                                 "OBVINCORCPLAN", EnumPermissaoUAU.Alterar _
+                                                                 "OBVINCORCPLAN", EnumPermissaoUAU.Alteracao _
                                                                 ).TemPermissao() Then
                             Resultado.AddMensagem(" ")
                             Resultado.AddMensagem($"Para prosseguir, solicite sua permissão de alteração para o programa OBVINCORCPLAN e para a seguinte Empresa|Obra: {planTotalInfoReq.Empresa_plt}|{planTotalInfoReq.Obra_plt}.")
@@ -431,7 +431,7 @@ Partial Public Class GerPlanejamentoObra
             End If
 
             'Verificação se o usúario possui permissão para inserir
-            _validadesPermissao = _gerPermissoes.UsuarioPossuiPermissao(Usuario, empresa, obra, "OBPLNOBR", EnumPermissaoUAU.Incluir)
+            _validadesPermissao = _gerPermissoes.UsuarioPossuiPermissao(Usuario, empresa, obra, "OBPLNOBR", EnumPermissaoUAU.Inclusao)
             If Not _validadesPermissao.TemPermissao Then
                 resultadoExec.Mensagem = _validadesPermissao.MensValidacao.ToString
                 Return resultadoExec

@@ -453,7 +453,7 @@ Partial Public Class GerProjecao
 
                 'Buscar desconto por código de servico
                 DescontoCodigoServico = ObterDescontoRetencaoImpostoCodigoServico(PagSI.Empresa_psi, PagSI.Obra_psi, PagSI.CodForn_psi,
-                                                                                  rsSaldo("NumCsf_comp").Value, Fiscal.TipoNotaFiscais.Todas,
+                                                                                  rsSaldo("NumCsf_comp").Value, Fiscal.TipoNotaFiscais.EntradaESaida,
                                                                                   rsSaldo("SaldoCodigoServico").Value, "01/01/" & Format(dataMed, "yyyy"), dataMed, PagSI.DataPgto_psi, rsSaldo("NumCid_obr").Value)
 
                 ' One discount entry is generated for each tax result returned for this service

@@ -166,7 +166,7 @@ Partial Public Class GerVP
 
             Dim gerFer As New CalculoParcelas.GerFeriados
             'parte 1 -> saber qual o tipo de dataVencimento aplico no modelo
-            tipoVenc = gerTipoVenc.ConsultarTipoVencimentoAtivoPorStatus(Comp.enumStatusTipoVenc.VIGENTE)
+            tipoVenc = gerTipoVenc.ConsultarTipoVencimentoAtivoPorStatus(Comp.enumStatusTipoVenc.Ativo)
 
 
             '----> saber qual o tipo de configuração o sistema deve usar para um dia que cai feriado

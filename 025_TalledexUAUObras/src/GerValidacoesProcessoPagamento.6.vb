@@ -73,7 +73,7 @@ Partial Public Class GerValidacoesProcessoPagamento
                     ' the remaining installments and discounts. An empty setting turns the check
                     ' off, and the FIDATAPROC insert permission exempts the user.
                     strAntecipProc = cfgUAU.ConsultaConfigEmpresa(parc.Empresa_proc, "WNAntecipProc", "")
-                    If strAntecipProc.Length > 0 AndAlso Not permissao.UsuarioPossuiPermissao(usuario, parc.Empresa_proc, parc.Obra_Proc, "FIDATAPROC", EnumPermissaoUAU.Inserir).TemPermissao Then
+                    If strAntecipProc.Length > 0 AndAlso Not permissao.UsuarioPossuiPermissao(usuario, parc.Empresa_proc, parc.Obra_Proc, "FIDATAPROC", EnumPermissaoUAU.Inclusao).TemPermissao Then
 
                         ' The limit is today plus N days with the time dropped by formatting to
                         ' "dd/MM/yyyy" and parsing back. With N = 3 and now = day 10 at 15:00, the
@@ -214,7 +214,7 @@ Partial Public Class GerValidacoesProcessoPagamento
                 obraProc = descontoVinculado(0).Dados_proc.Obra_Proc
 
                 strAntecipProc = cfgUAU.ConsultaConfigEmpresa(empresaProc, "WNAntecipProc", "")
-                validaResp = permissao.UsuarioPossuiPermissao(usuario, empresaProc, obraProc, "FIDATAPROC", EnumPermissaoUAU.Inserir)
+                validaResp = permissao.UsuarioPossuiPermissao(usuario, empresaProc, obraProc, "FIDATAPROC", EnumPermissaoUAU.Inclusao)
 
             End If
 

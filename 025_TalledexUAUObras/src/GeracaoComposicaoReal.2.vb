@@ -35,10 +35,10 @@ Partial Public Class GeracaoComposicaoReal
 
             cpInfo = New CopiarObjetoUtil
 
-            lpCntrPl = _listaContratosInat.Where(Function(cp) cp.Obra_CntrPl = infoIns.Obra_cins AndAlso
-                                                                            cp.Contrato_CntrPl = infoIns.Contrato_cins AndAlso
-                                                                            cp.Serv_CntrPl = infoIns.Comp_cins AndAlso
-                                                                            cp.Prod_CntrPl = infoIns.Prod_cins).ToList.FirstOrDefault
+            lpCntrPl = _listaContratosInat.Where(Function(cp) cp.Obra_ContPl = infoIns.Obra_cins AndAlso
+                                                                            cp.Contrato_ContPl = infoIns.Contrato_cins AndAlso
+                                                                            cp.Serv_ContPl = infoIns.Comp_cins AndAlso
+                                                                            cp.Produto_ContPl = infoIns.Prod_cins).ToList.FirstOrDefault
             If IsNothing(lpCntrPl) = False Then
 
                 ' Free contract value is linked minus approved, then minus what pending
@@ -259,9 +259,9 @@ Partial Public Class GeracaoComposicaoReal
                                               p.Obra_pedsi = infoIns.Obra_cins AndAlso
                                               p.Contrato_pedsi = infoIns.Contrato_cins AndAlso
                                               p.Item_pedsi = infoIns.Item_cins AndAlso
-                                              p.Prod_pedsi = infoIns.Prod_cins AndAlso
-                                              p.Serv_pedsi = infoIns.Comp_cins AndAlso
-                                              p.Ins_pedsi = infoIns.Ins_cins).ToList().FirstOrDefault
+                                              p.Produto_pedsi = infoIns.Prod_cins AndAlso
+                                              p.Servico_pedsi = infoIns.Comp_cins AndAlso
+                                              p.InsVinc_pedsi = infoIns.Ins_cins).ToList().FirstOrDefault
 
             If IsNothing(lpItempedSI) = False Then
 

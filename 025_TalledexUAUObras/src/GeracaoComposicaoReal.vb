@@ -294,7 +294,7 @@ Partial Public Class GeracaoComposicaoReal
             ' Runs the initial update, the per-item changes and the order updates together.
             cmdSQL.ExecutarComandos("Geração da composição real", True, Nothing)
 
-            gerPlan.GravarHistoricoAlteracaoSIPorLista(OrigemAlteracaoSI.TransfCusto, 0)
+            gerPlan.GravarHistoricoAlteracaoSIPorLista(OrigemAlteracaoSI.GeracaoCompRealTransfCustoMassa, 0)
 
             GerarComposicaoRealFolhaTransfCusto(plan)
 
@@ -457,7 +457,7 @@ Partial Public Class GeracaoComposicaoReal
             cmdSQL.ExecutarComandos("Verba em contrato", True, Nothing)
 
             ' History covers both batches and is written only after both have run.
-            gerPlan.GravarHistoricoAlteracaoSIPorLista(OrigemAlteracaoSI.ItemInativo, 0)
+            gerPlan.GravarHistoricoAlteracaoSIPorLista(OrigemAlteracaoSI.GeracaoCompRealInsumoInativo, 0)
 
             ' Runs last, after the history is saved.
             AtualizarSolicitacaoAprovacaoPlanejamentoComItensInativos()

@@ -81,7 +81,7 @@ Partial Public Class TransferenciaProcessoPagamento
                     If nContrato <> 0 Then
                         ' Only the first contract entry with this number is removed.
                         listaContratosTransf.Remove(listaContratosTransf.Where(Function(cont) cont.NumCont_Cont = nContrato).FirstOrDefault)
-                        listaContratoPl.RemoveAll(Function(cont) cont.NumCont_ConPl = nContrato)
+                        listaContratoPl.RemoveAll(Function(cont) cont.CodCont_ContPl = nContrato)
                         listaMedicaoPl.RemoveAll(Function(med) med.NumCont_medpl = nContrato)
                         ' This runs before the process is removed below, so the current process is
                         ' still in the list and appears in the returned text.

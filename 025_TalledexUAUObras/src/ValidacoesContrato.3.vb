@@ -22,7 +22,7 @@ Partial Public Class ValidacoesContrato
         Try
             ' Permission on OBCONT is checked before anything is read from the contract.
             Using permissao As New Comp.GerPermissoes
-                With permissao.UsuarioPossuiPermissao(usuario, codEmpresa, codObra, "OBCONT", Comp.EnumPermissaoUAU.Aprovar)
+                With permissao.UsuarioPossuiPermissao(usuario, codEmpresa, codObra, "OBCONT", Comp.EnumPermissaoUAU.Autorizacao_Aprovacao)
                     If Not .TemPermissao Then
                         ret.AddMensagem(.MensValidacao)
                         ret.Sucesso = False
@@ -262,7 +262,7 @@ Partial Public Class ValidacoesContrato
             ' For measurements, permission is checked after the approval structure. For contracts,
             ' it is checked first.
             Using permissao As New Comp.GerPermissoes
-                With permissao.UsuarioPossuiPermissao(Usuario, Empresa, Obra, "OBMEDCONT", Comp.EnumPermissaoUAU.Aprovar)
+                With permissao.UsuarioPossuiPermissao(Usuario, Empresa, Obra, "OBMEDCONT", Comp.EnumPermissaoUAU.Autorizacao_Aprovacao)
                     If Not .TemPermissao Then
                         ret.AddMensagem(.MensValidacao)
                         ret.Sucesso = False

@@ -221,11 +221,11 @@ Public Class ValidacoesOrcamento
                 Dim permissao As EnumPermissaoUAU
                 Select Case acao
                     Case eAcao.enInserir
-                        permissao = EnumPermissaoUAU.Inserir
+                        permissao = EnumPermissaoUAU.Inclusao
                     Case eAcao.enAlterar
-                        permissao = EnumPermissaoUAU.Alterar
+                        permissao = EnumPermissaoUAU.Alteracao
                     Case eAcao.enExcluir
-                        permissao = EnumPermissaoUAU.Excluir
+                        permissao = EnumPermissaoUAU.Exclusao
                 End Select
 
                 'Validando permissoes na planilha cronograma
@@ -576,19 +576,19 @@ Public Class ValidacoesOrcamento
 
             Select Case acao
                 Case eAcao.enInserir
-                    resultadoPermissao = gerPermissao.UsuarioPossuiPermissao(_usuarioLogado, _empresa, _obra, "OBORCOBR", EnumPermissaoUAU.Inserir)
+                    resultadoPermissao = gerPermissao.UsuarioPossuiPermissao(_usuarioLogado, _empresa, _obra, "OBORCOBR", EnumPermissaoUAU.Inclusao)
                     If Not resultadoPermissao.TemPermissao Then
                         resultado.Mensagem = resultadoPermissao.MensValidacao
                         Return resultado
                     End If
                 Case eAcao.enAlterar
-                    resultadoPermissao = gerPermissao.UsuarioPossuiPermissao(_usuarioLogado, _empresa, _obra, "OBORCOBR", EnumPermissaoUAU.Alterar)
+                    resultadoPermissao = gerPermissao.UsuarioPossuiPermissao(_usuarioLogado, _empresa, _obra, "OBORCOBR", EnumPermissaoUAU.Alteracao)
                     If Not resultadoPermissao.TemPermissao Then
                         resultado.Mensagem = resultadoPermissao.MensValidacao
                         Return resultado
                     End If
                 Case eAcao.enExcluir
-                    resultadoPermissao = gerPermissao.UsuarioPossuiPermissao(_usuarioLogado, _empresa, _obra, "OBORCOBR", EnumPermissaoUAU.Excluir)
+                    resultadoPermissao = gerPermissao.UsuarioPossuiPermissao(_usuarioLogado, _empresa, _obra, "OBORCOBR", EnumPermissaoUAU.Exclusao)
                     If Not resultadoPermissao.TemPermissao Then
                         resultado.Mensagem = resultadoPermissao.MensValidacao
                         Return resultado

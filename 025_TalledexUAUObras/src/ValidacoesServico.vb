@@ -348,7 +348,7 @@ Public Class ValidacoesServico
         Try
 
             ' Replanning requires the Alterar permission on this screen code.
-            Return validacoesGerais.ValidarPermissao (Comp.EnumPermissaoUAU.Alterar, "OBPLNOBR", usuarioLogado)
+            Return validacoesGerais.ValidarPermissao (Comp.EnumPermissaoUAU.Alteracao, "OBPLNOBR", usuarioLogado)
 
         Catch ex As Exception
             Throw

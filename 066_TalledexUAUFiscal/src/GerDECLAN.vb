@@ -371,15 +371,15 @@ Imports Talledex.UAU.Repositorio
             dao.Query.AddResultColumn(_Empresas.Parameters.Fax_emp.ColumnName)
             dao.Query.AddResultColumn(_Cidades.Parameters.CodIBGE_cid.ColumnAlias, "CodIBGE")
 
-            dao.Joins.Add(_Empresas.Joins.LogBairro, DAL.JoinParameter.enumJoinType.Left)
-            dao.Joins(_Empresas.Joins.LogBairro).NumBrr_emp.JoinColumn = _LogBairro.Parameters.NumBrr_logBrr.ColumnName
-            dao.Joins(_Empresas.Joins.LogBairro).NumLogr_emp.JoinColumn = _LogBairro.Parameters.NumLogr_logBrr.ColumnName
-            dao.Joins.Add(_Empresas.Joins.Logradouro, DAL.JoinParameter.enumJoinType.Left)
-            dao.Joins(_Empresas.Joins.Logradouro).AddJoinCondition(dao.Joins(_Empresas.Joins.LogBairro), _LogBairro.Parameters.NumLogr_logBrr, DAL.WhereParameter.Operand.Equal).JoinColumn = _Logradouro.Parameters.Num_logr.ColumnName
-            dao.Joins.Add(_Empresas.Joins.Bairro, DAL.JoinParameter.enumJoinType.Left)
-            dao.Joins(_Empresas.Joins.Bairro).AddJoinCondition(dao.Joins(_Empresas.Joins.LogBairro), _LogBairro.Parameters.NumBrr_logBrr, DAL.WhereParameter.Operand.Equal).JoinColumn = _Bairro.Parameters.Num_brr.ColumnName
-            dao.Joins.Add(_Empresas.Joins.Cidades, DAL.JoinParameter.enumJoinType.Left)
-            dao.Joins(_Empresas.Joins.Cidades).AddJoinCondition(dao.Joins(_Empresas.Joins.Bairro), _Bairro.Parameters.NumCid_brr, DAL.WhereParameter.Operand.Equal).JoinColumn = _Cidades.Parameters.Num_cid.ColumnName
+            dao.Joins.Add("LogBairro", DAL.JoinParameter.enumJoinType.Left)
+            dao.Joins("LogBairro").NumBrr_emp.JoinColumn = _LogBairro.Parameters.NumBrr_logBrr.ColumnName
+            dao.Joins("LogBairro").NumLogr_emp.JoinColumn = _LogBairro.Parameters.NumLogr_logBrr.ColumnName
+            dao.Joins.Add("Logradouro", DAL.JoinParameter.enumJoinType.Left)
+            dao.Joins("Logradouro").AddJoinCondition(dao.Joins("LogBairro"), _LogBairro.Parameters.NumLogr_logBrr, DAL.WhereParameter.Operand.Equal).JoinColumn = _Logradouro.Parameters.Num_logr.ColumnName
+            dao.Joins.Add("Bairro", DAL.JoinParameter.enumJoinType.Left)
+            dao.Joins("Bairro").AddJoinCondition(dao.Joins("LogBairro"), _LogBairro.Parameters.NumBrr_logBrr, DAL.WhereParameter.Operand.Equal).JoinColumn = _Bairro.Parameters.Num_brr.ColumnName
+            dao.Joins.Add("Cidades", DAL.JoinParameter.enumJoinType.Left)
+            dao.Joins("Cidades").AddJoinCondition(dao.Joins("Bairro"), _Bairro.Parameters.NumCid_brr, DAL.WhereParameter.Operand.Equal).JoinColumn = _Cidades.Parameters.Num_cid.ColumnName
 
             dao.Where.Codigo_emp.Value = dados.empresa
             dao.Query.Load("AND")

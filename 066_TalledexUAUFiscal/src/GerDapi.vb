@@ -313,7 +313,7 @@ Public Class GerDAPI
     ''' </summary>
     Public Function ConsultarNFSaida(ByVal empresas As String, ByVal tipoNF As Integer,
                                      ByVal dtReferencia As Date) As Object
-        Dim rs As New NotasFiscais : Dim str As New StringBuilder : Dim rsAux As New Recordset
+        Dim rs As New Repositorio.NotasFiscais : Dim str As New StringBuilder : Dim rsAux As New Recordset
 
         Try
             str.Append("Select 1 As TipoNF, CFOP.Grupo_cfop, SUBSTRING(ItensNotaFiscalProduto.CFOP_infp, 1, 1) As Tipo, ")
@@ -362,7 +362,7 @@ Public Class GerDAPI
     ''' </summary>
     Public Function ConsultarNFSaidaSubTotal(ByVal empresas As String, ByVal tipoNF As Integer,
                                              ByVal dtReferencia As Date) As Object
-        Dim rs As New NotasFiscais : Dim str As New StringBuilder : Dim rsAux As New Recordset
+        Dim rs As New Repositorio.NotasFiscais : Dim str As New StringBuilder : Dim rsAux As New Recordset
 
         str.Append("SELECT 1 AS TipoNF, SUBSTRING(ItensNotaFiscalProduto.CFOP_infp, 1, 1) AS Tipo,  ")
         str.Append("	SUM(ISNULL(ValTotProd_infp + ValTotIPI_infp + ValFrete_infp + ValSeguro_infp +  ")
@@ -402,7 +402,7 @@ Public Class GerDAPI
     End Function
 
     Public Function ConsultarNFSaidaTotal(ByVal empresas As String, ByVal dtReferencia As Date) As Object
-        Dim str As New StringBuilder : Dim rs As New NotasFiscais : Dim rsAux As New Recordset
+        Dim str As New StringBuilder : Dim rs As New Repositorio.NotasFiscais : Dim rsAux As New Recordset
 
         str.Append("SELECT 1 AS TipoNF, ")
         str.Append("	SUM(ISNULL(ValTotProd_infp + ValTotIPI_infp + ValFrete_infp + ValSeguro_infp +  ")

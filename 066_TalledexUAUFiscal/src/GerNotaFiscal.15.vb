@@ -33,10 +33,10 @@ Partial Public Class GerNotaFiscal
             ' numeric column under the NumNfAux_nf name. If the branches top out at 41, 57 and 12,
             ' the result is 58. All branches must keep that single column and alias, or the union
             ' and the outer MAX break.
-            sql.AppendFormat("Select MAX({0}) + 1 As {0} FROM (", NotasFiscais.ColumnNames.NumNfAux_nf)
+            sql.AppendFormat("Select MAX({0}) + 1 As {0} FROM (", Repositorio.NotasFiscais.ColumnNames.NumNfAux_nf)
 
             'Montando Query para Saída
-            objNotas.Query.AddResultColumn("COALESCE(CAST(NumNfAux_nf As NUMERIC(20)), 0)", NotasFiscais.ColumnNames.NumNfAux_nf)
+            objNotas.Query.AddResultColumn("COALESCE(CAST(NumNfAux_nf As NUMERIC(20)), 0)", Repositorio.NotasFiscais.ColumnNames.NumNfAux_nf)
 
             objNotas.Where.EmpresaEscr_nf.UseParameter = False
             objNotas.Where.EmpresaEscr_nf.Value = EmpresaEscr
@@ -132,7 +132,7 @@ Partial Public Class GerNotaFiscal
             ' A fresh object so the second branch starts with no filters from the first.
             objNotas = New Repositorio.NotasFiscais
 
-            objNotas.Query.AddResultColumn("COALESCE(CAST(NumNfAux_nf AS NUMERIC(20)), 0)", NotasFiscais.ColumnNames.NumNfAux_nf)
+            objNotas.Query.AddResultColumn("COALESCE(CAST(NumNfAux_nf AS NUMERIC(20)), 0)", Repositorio.NotasFiscais.ColumnNames.NumNfAux_nf)
 
             ' Left join to the company address, matched on company and invoice number below. Rows
             ' with no address row get a NULL CEP, so the range filter drops them.
@@ -276,7 +276,7 @@ Partial Public Class GerNotaFiscal
             ' column is aliased to the outgoing name so the union lines up.
             If NfEletronica Then
                 'Completando Query para Nota Fiscal Eletrônica
-                objNotasEnt.Query.AddResultColumn("COALESCE(CAST(NumNfAux_nfe AS NUMERIC(20)), 0)", NotasFiscais.ColumnNames.NumNfAux_nf)
+                objNotasEnt.Query.AddResultColumn("COALESCE(CAST(NumNfAux_nfe AS NUMERIC(20)), 0)", Repositorio.NotasFiscais.ColumnNames.NumNfAux_nf)
 
                 objNotasEnt.Where.EmpresaEscr_nfe.UseParameter = False
                 objNotasEnt.Where.EmpresaEscr_nfe.Value = EmpresaEscr
@@ -372,12 +372,12 @@ Partial Public Class GerNotaFiscal
 
             ' MAX over no rows yields one NULL row, not an empty set. Both cases start the
             ' sequence at 1, returned as the string "1".
-            If dt.RecordCount = 0 OrElse IsDBNull(dt.Fields(NotasFiscais.ColumnNames.NumNfAux_nf).Value) Then
+            If dt.RecordCount = 0 OrElse IsDBNull(dt.Fields(Repositorio.NotasFiscais.ColumnNames.NumNfAux_nf).Value) Then
                 'O Primeiro número Seqüencial é o 1.
                 Return 1
             Else
                 ' The NUMERIC result comes back as plain digits, e.g. "58".
-                Return CStr(dt.Fields(NotasFiscais.ColumnNames.NumNfAux_nf).Value)
+                Return CStr(dt.Fields(Repositorio.NotasFiscais.ColumnNames.NumNfAux_nf).Value)
             End If
 
 

@@ -72,15 +72,15 @@ Partial Public Class GerNotaFiscal
             notaFiscalSaida.Query.AddResultColumn("NumNf_nfe")
             notaFiscalSaida.Query.AddResultColumn("Situacao_nfe")
             notaFiscalSaida.Query.AddResultColumn("NumSeqCancelamentoNFe_nfe")
-            notaFiscalSaida.Query.AddResultColumn(NotasFiscaisInfo.Cols.NumNfAux_nf)
-            notaFiscalSaida.Query.AddResultColumn(NotasFiscaisInfo.Cols.Status_nf)
+            notaFiscalSaida.Query.AddResultColumn(_NotasFiscais.ColumnNames.NumNfAux_nf)
+            notaFiscalSaida.Query.AddResultColumn(_NotasFiscais.ColumnNames.Status_nf)
             ' EntradaSaida tells the halves apart in the combined result: 1 marks an outgoing
             ' invoice row and 0 an incoming one.
             notaFiscalSaida.Query.AddResultExpression("1", "EntradaSaida")
 
             notaFiscalSaida.Joins.Add("NotasFiscais", JoinParameter.enumJoinType.Inner)
-            notaFiscalSaida.Joins("NotasFiscais").Empresa_nfe.JoinColumn = NotasFiscaisInfo.Cols.Empresa_nf
-            notaFiscalSaida.Joins("NotasFiscais").NumNf_nfe.JoinColumn = NotasFiscaisInfo.Cols.Num_nf
+            notaFiscalSaida.Joins("NotasFiscais").Empresa_nfe.JoinColumn = _NotasFiscais.ColumnNames.Empresa_nf
+            notaFiscalSaida.Joins("NotasFiscais").NumNf_nfe.JoinColumn = _NotasFiscais.ColumnNames.Num_nf
 
             notaFiscalSaida.Where.ChaveNFe_nfe.UseParameter = False
             ' With UseParameter off, the value is written straight into the SQL text. It is
@@ -90,7 +90,7 @@ Partial Public Class GerNotaFiscal
 
             ' EmpresaEscr_nf belongs to the joined NotasFiscais table, so this condition is
             ' built by hand from that entity's parameter and inlined as a literal integer.
-            Dim WherEmpresaEscr_nf As New WhereParameter(NotasFiscaisInfo.ColumnNames.EmpresaEscr_nf, notasFiscaisSaida.Where.EmpresaEscr_nf.Param, WhereParameter.Operand.Equal)
+            Dim WherEmpresaEscr_nf As New WhereParameter(_NotasFiscais.ColumnNames.EmpresaEscr_nf, notasFiscaisSaida.Where.EmpresaEscr_nf.Param, WhereParameter.Operand.Equal)
             WherEmpresaEscr_nf.UseParameter = False
             WherEmpresaEscr_nf.Value = EmpresaEscr_nf
             notaFiscalSaida.Query.AddWhereParemeter(WherEmpresaEscr_nf)
@@ -105,20 +105,20 @@ Partial Public Class GerNotaFiscal
             ' Each incoming column is aliased to the outgoing column's name, and the six
             ' columns plus EntradaSaida must stay in the same order on both sides of the UNION
             ' ALL, because the union matches columns by position.
-            notaFiscalEntrada.Query.AddResultColumn(NotasFiscaisEntInfo.ColumnNames.NumNfAux_nfe, NotasFiscaisInfo.Cols.NumNfAux_nf)
-            notaFiscalEntrada.Query.AddResultColumn("Status_nfe", NotasFiscaisInfo.Cols.Status_nf)
+            notaFiscalEntrada.Query.AddResultColumn(_NotasFiscaisEnt.ColumnNames.NumNfAux_nfe, _NotasFiscais.ColumnNames.NumNfAux_nf)
+            notaFiscalEntrada.Query.AddResultColumn("Status_nfe", _NotasFiscais.ColumnNames.Status_nf)
             notaFiscalEntrada.Query.AddResultExpression("0", "EntradaSaida")
 
             notaFiscalEntrada.Joins.Add("NotasFiscaisEnt", JoinParameter.enumJoinType.Inner)
-            notaFiscalEntrada.Joins("NotasFiscaisEnt").Empresa_nfee.JoinColumn = NotasFiscaisEntInfo.ColumnNames.Empresa_nfe
-            notaFiscalEntrada.Joins("NotasFiscaisEnt").NumNfe_nfee.JoinColumn = NotasFiscaisEntInfo.ColumnNames.Num_nfe
+            notaFiscalEntrada.Joins("NotasFiscaisEnt").Empresa_nfee.JoinColumn = _NotasFiscaisEnt.ColumnNames.Empresa_nfe
+            notaFiscalEntrada.Joins("NotasFiscaisEnt").NumNfe_nfee.JoinColumn = _NotasFiscaisEnt.ColumnNames.Num_nfe
 
-            Dim WhereChaveNFe_nfe As New WhereParameter(NotasFiscaisEntInfo.ColumnNames.ChaveNFe_nfe, notasFiscaisEntrada.Where.ChaveNFe_nfe.Param, WhereParameter.Operand.Equal)
+            Dim WhereChaveNFe_nfe As New WhereParameter(_NotasFiscaisEnt.ColumnNames.ChaveNFe_nfe, notasFiscaisEntrada.Where.ChaveNFe_nfe.Param, WhereParameter.Operand.Equal)
             WhereChaveNFe_nfe.UseParameter = False
             WhereChaveNFe_nfe.Value = String.Format("'{0}'", Replace(ChaveNFe, "'", "''"))
             notaFiscalEntrada.Query.AddWhereParemeter(WhereChaveNFe_nfe)
 
-            Dim WherEmpresaEscr_nfe As New WhereParameter(NotasFiscaisEntInfo.ColumnNames.EmpresaEscr_nfe, notasFiscaisEntrada.Where.EmpresaEscr_nfe.Param, WhereParameter.Operand.Equal)
+            Dim WherEmpresaEscr_nfe As New WhereParameter(_NotasFiscaisEnt.ColumnNames.EmpresaEscr_nfe, notasFiscaisEntrada.Where.EmpresaEscr_nfe.Param, WhereParameter.Operand.Equal)
             WherEmpresaEscr_nfe.UseParameter = False
             WherEmpresaEscr_nfe.Value = EmpresaEscr_nf
             notaFiscalEntrada.Query.AddWhereParemeter(WherEmpresaEscr_nfe)
@@ -381,7 +381,7 @@ Partial Public Class GerNotaFiscal
         Dim selectNF = New Repositorio.NotasFiscais()
 
         Try
-            selectNF.Query.AddResultColumn(NotasFiscaisInfo.Cols.Tipo_nf)
+            selectNF.Query.AddResultColumn(_NotasFiscais.ColumnNames.Tipo_nf)
             selectNF.Query.AddResultExpression("Endereco.CodIBGE", "CodIBGE_nf")
 
             Dim qry As String = MontaEnderecoNFSaida(GerNotaFiscal.TipoEnderecoSaida.EmpresaEscrituracao, Empresa_nf, -1, Num_nf, -1)
@@ -403,7 +403,7 @@ Partial Public Class GerNotaFiscal
             ' When the address has no IBGE code, the type is read from the raw Tipo_nf column
             ' of the loaded row.
             If selectNF.DefaultView.Fields("CodIBGE_nf").Value Is Nothing OrElse IsDBNull(selectNF.DefaultView.Fields("CodIBGE_nf").Value) Then
-                Return CType(CInt(selectNF.DefaultView.Fields(NotasFiscaisInfo.Cols.Tipo_nf).Value), TiposModelosNotasFiscais)
+                Return CType(CInt(selectNF.DefaultView.Fields(_NotasFiscais.ColumnNames.Tipo_nf).Value), TiposModelosNotasFiscais)
             Else
                 Return selectNF.Tipo_nf
             End If

@@ -292,8 +292,8 @@ Partial Public Class GerNotaFiscal
                 .Joins("NotasFiscais").NumNf_nfse.JoinColumn = "Num_nf"
 
                 ' Filters on the substitute columns, not on the invoice's own key.
-                .Query.AddWhereParemeter(WhereParameter.Conj.__, "NotaFiscalServElet.EmpresaNfSub_nfse", SqlDbType.Int, WhereParameter.Operand.Igual, Empresa_nf)
-                .Query.AddWhereParemeter(WhereParameter.Conj.__, "NotaFiscalServElet.NumNfSub_nfse", SqlDbType.Int, WhereParameter.Operand.Igual, Num_nf)
+                .Query.AddWhereParemeter(WhereParameter.Conj.AND_, "NotaFiscalServElet.EmpresaNfSub_nfse", SqlDbType.Int, WhereParameter.Operand.Igual, Empresa_nf)
+                .Query.AddWhereParemeter(WhereParameter.Conj.AND_, "NotaFiscalServElet.NumNfSub_nfse", SqlDbType.Int, WhereParameter.Operand.Igual, Num_nf)
 
                 .Query.Load("AND")
 
@@ -318,7 +318,7 @@ Partial Public Class GerNotaFiscal
             With objEmpFiscal
 
                 .Query.AddResultColumn("CodigoCMC_efisc", "codigoCMCEmpresa")
-                .Query.AddWhereParemeter(WhereParameter.Conj.__, "EmpFiscal.Empresa_efisc", SqlDbType.Int, WhereParameter.Operand.Igual, Empresa_nf)
+                .Query.AddWhereParemeter(WhereParameter.Conj.AND_, "EmpFiscal.Empresa_efisc", SqlDbType.Int, WhereParameter.Operand.Igual, Empresa_nf)
                 .Query.Load("AND") ' Carrega Instrucao Sql.
                 ' Returns on the first row, so this loop acts as an If; any further rows are
                 ' ignored.

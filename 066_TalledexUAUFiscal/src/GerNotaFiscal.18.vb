@@ -59,8 +59,8 @@ Partial Public Class GerNotaFiscal
             NF.Joins.Add("NotaFiscalServElet", JoinParameter.enumJoinType.LeftJoin)
             ' Electronic service data hangs off NotasFiscais, not NotaFiscalEnvio, so it is NULL
             ' whenever the invoice join finds nothing.
-            NF.Joins("NotaFiscalServElet").AddJoinCondition(NF.Joins("NotasFiscais"), NotasFiscais.Parameters.Empresa_nf).JoinColumn = "Empresa_nfse"
-            NF.Joins("NotaFiscalServElet").AddJoinCondition(NF.Joins("NotasFiscais"), NotasFiscais.Parameters.Num_nf).JoinColumn = "NumNf_nfse"
+            NF.Joins("NotaFiscalServElet").AddJoinCondition(NF.Joins("NotasFiscais"), Repositorio.NotasFiscais.Parameters.Empresa_nf).JoinColumn = "Empresa_nfse"
+            NF.Joins("NotaFiscalServElet").AddJoinCondition(NF.Joins("NotasFiscais"), Repositorio.NotasFiscais.Parameters.Num_nf).JoinColumn = "NumNf_nfse"
 
             NF.Where.Num_nflt.Value = Num_nflt
             NF.Where.TipoEnvio_nflt.Value = 0

@@ -34,12 +34,12 @@ Partial Public Class GerNotaFiscal
 
             SQL.Append("UPDATE NotasFiscais SET ")
             SQL.AppendFormat("NumRPSPrefeitura_nf = @NumRPSPrefeitura_nf")
-            Parameter.Add(NotasFiscais.Parameters.NumRPSPrefeitura_nf, NumRPSPrefeitura_nf)
+            Parameter.Add(Repositorio.NotasFiscais.Parameters.NumRPSPrefeitura_nf, NumRPSPrefeitura_nf)
             ' The number is counted per EmpresaEscr_nf and series but written to the row matched
             ' by NumRPS_nf and Empresa_nf.
             SQL.Append(" WHERE NumRPS_nf = @NumRPS_nf AND Empresa_nf = @Empresa_nf")
-            Parameter.Add(NotasFiscais.Parameters.NumRPS_nf, NumRps_nf)
-            Parameter.Add(NotasFiscais.Parameters.Empresa_nf, EmpresaEscr)
+            Parameter.Add(Repositorio.NotasFiscais.Parameters.NumRPS_nf, NumRps_nf)
+            Parameter.Add(Repositorio.NotasFiscais.Parameters.Empresa_nf, EmpresaEscr)
             ObjNotaFiscal.ExecuteSql(SQL.ToString(), Parameter, 1)
 
         Catch ex As Exception
@@ -174,9 +174,9 @@ Partial Public Class GerNotaFiscal
             SQL.AppendFormat("NumRPSPrefeitura_nf = (NumRPSPrefeitura_nf - @QuantidadeLinhas)")
             Parameter.Add(UAUADODBUtil.CriaADODBAParameter("@QuantidadeLinhas", System.Data.SqlDbType.Int, 0), QuantidadeRPS)
             SQL.Append(" WHERE Empresa_nf = @Empresa_nf AND NumRPSPrefeitura_nf > @NumRPSPrefeitura_nf AND Serie_nf = @Serie_nf")
-            Parameter.Add(NotasFiscais.Parameters.Empresa_nf, EmpresaEscr_nf)
-            Parameter.Add(NotasFiscais.Parameters.NumRPSPrefeitura_nf, NumUltimaRps)
-            Parameter.Add(NotasFiscais.Parameters.Serie_nf, Serie_nf)
+            Parameter.Add(Repositorio.NotasFiscais.Parameters.Empresa_nf, EmpresaEscr_nf)
+            Parameter.Add(Repositorio.NotasFiscais.Parameters.NumRPSPrefeitura_nf, NumUltimaRps)
+            Parameter.Add(Repositorio.NotasFiscais.Parameters.Serie_nf, Serie_nf)
             ObjNotaFiscalEnvio.ExecuteSql(SQL.ToString(), Parameter, 1)
 
 
@@ -347,33 +347,33 @@ Partial Public Class GerNotaFiscal
                 ' Only 0 and 1 are written; any other status value is ignored.
                 If Status_nf = 0 OrElse Status_nf = 1 Then
                     SQL.AppendFormat("{0} Status_nf = @Status_nf", Separador)
-                    Parameter.Add(NotasFiscais.Parameters.Status_nf, Status_nf)
+                    Parameter.Add(Repositorio.NotasFiscais.Parameters.Status_nf, Status_nf)
                     Separador = ","
                 End If
             End If
             If Not String.IsNullOrEmpty(NumNfAux_nf) Then
                 SQL.AppendFormat("{0} NumNfAux_nf = @NumNfAux_nf", Separador)
-                Parameter.Add(NotasFiscais.Parameters.NumNfAux_nf, NumNfAux_nf)
+                Parameter.Add(Repositorio.NotasFiscais.Parameters.NumNfAux_nf, NumNfAux_nf)
                 Separador = ","
             End If
             If Not String.IsNullOrEmpty(Obs_nf) Then
                 SQL.AppendFormat("{0} Obs_nf = @Obs_nf", Separador)
-                Parameter.Add(NotasFiscais.Parameters.Obs_nf, Obs_nf)
+                Parameter.Add(Repositorio.NotasFiscais.Parameters.Obs_nf, Obs_nf)
                 Separador = ","
             End If
             If NumRPSPrefeitura_nf <> "-1" Then
                 SQL.AppendFormat("{0} NumRPSPrefeitura_nf = @NumRPSPrefeitura_nf", Separador)
                 ' Passing "" writes NULL, while "-1" leaves the number untouched.
                 If NumRPSPrefeitura_nf = "" Then
-                    Parameter.Add(NotasFiscais.Parameters.NumRPSPrefeitura_nf, DBNull.Value)
+                    Parameter.Add(Repositorio.NotasFiscais.Parameters.NumRPSPrefeitura_nf, DBNull.Value)
                 Else
-                    Parameter.Add(NotasFiscais.Parameters.NumRPSPrefeitura_nf, NumRPSPrefeitura_nf)
+                    Parameter.Add(Repositorio.NotasFiscais.Parameters.NumRPSPrefeitura_nf, NumRPSPrefeitura_nf)
                 End If
                 Separador = ","
             End If
             SQL.Append(" WHERE Num_nf = @Num_nf AND Empresa_nf = @Empresa_nf")
-            Parameter.Add(NotasFiscais.Parameters.Num_nf, Num_nf)
-            Parameter.Add(NotasFiscais.Parameters.Empresa_nf, Empresa_nf)
+            Parameter.Add(Repositorio.NotasFiscais.Parameters.Num_nf, Num_nf)
+            Parameter.Add(Repositorio.NotasFiscais.Parameters.Empresa_nf, Empresa_nf)
             ObjNotaFiscal.ExecuteSql(SQL.ToString(), Parameter, 1)
 
         Catch ex As Exception

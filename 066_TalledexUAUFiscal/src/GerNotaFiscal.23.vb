@@ -43,7 +43,7 @@ Partial Public Class GerNotaFiscal
                                                                                                   DTONFSaida.infoNotasFiscais.NumCsf_nf, _
                                                                                                   CInt(Rst.Fields("CodigoCidade").Value & ""), _
                                                                                                   DTONFSaida.infoNotasFiscais.NumCid_nf, _
-                                                                                                  Talledex.UAU.Fiscal.TiposAuxiliaresNotaFiscal.TipoNotaFiscais.Saida, _
+                                                                                                  TipoNotaFiscais.Saida, _
                                                                                                   repoPes.DefaultView.Fields("TipoPes").Value, _
                                                                                                   DTONFSaida.infoNotasFiscais.CNAE_nf, _
                                                                                                   "")
@@ -353,8 +353,8 @@ Partial Public Class GerNotaFiscal
             End If
 
             '#30385
-            Dim _reformaTributariaBLL As New Talledex.UAU.Fiscal.ReformaTributaria.BLL.GerReformaTributaria
-            Dim _dadosReforma As New ReformaTributaria.BLL.GerReformaTributaria.DadosCalculoReformaTributariaDTO
+            Dim _reformaTributariaBLL As New GerReformaTributaria
+            Dim _dadosReforma As New GerReformaTributaria.DadosCalculoReformaTributariaDTO
 
             ' Only services feed the reform calculation. PIS and COFINS count only when they are
             ' deducted on the note. ISS always counts, whatever DeduzirNfISS_nfts says. CSLL, IRRF

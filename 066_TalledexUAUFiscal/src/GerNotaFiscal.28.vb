@@ -276,11 +276,11 @@ Partial Public Class GerNotaFiscal
         Dim gerEmpresa As New Talledex.UAU.Comp.GerEmpresas
         Dim rsEmpresa As UAUADODB.Recordset
         Dim gerLocalidade As New Talledex.UAU.Comp.GerLocalidade
-        Dim enderecoOut As NotaFiscal.ClassesDeNegocio.NFSaida.NotaFiscalEnderecoInfoExt
+        Dim enderecoOut As NotaFiscalEnderecoInfoExt
 
         Try
 
-            enderecoOut = New NotaFiscal.ClassesDeNegocio.NFSaida.NotaFiscalEnderecoInfoExt
+            enderecoOut = New NotaFiscalEnderecoInfoExt
 
             ' Every field read below comes from this recordset. The lookup must return a row for
             ' the company, because the fields are read without checking for end of file.

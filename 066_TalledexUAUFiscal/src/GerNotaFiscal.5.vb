@@ -229,30 +229,30 @@ Partial Public Class GerNotaFiscal
 
             ' Customer name, e-mail and trade name come from this join on the invoice's
             ' CodPes_nf.
-            colNotasFiscais.Joins.Add(_Pessoas.str.TableName, JoinParameter.enumJoinType.INNER)
-            colNotasFiscais.Joins.Item(_Pessoas.str.TableName).CodPes_nf.JoinColumn = _Pessoas.ColumnNames.Cod_pes
+            colNotasFiscais.Joins.Add(_Pessoas.TableName, JoinParameter.enumJoinType.INNER)
+            colNotasFiscais.Joins.Item(_Pessoas.TableName).CodPes_nf.JoinColumn = _Pessoas.ColumnNames.Cod_pes
 
             'Intermediário
-            colNotasFiscais.Joins.Add(_Pessoas.str.TableName, "PessoasIntermediario", JoinParameter.enumJoinType.INNER, False)
+            colNotasFiscais.Joins.Add(_Pessoas.TableName, "PessoasIntermediario", JoinParameter.enumJoinType.INNER, False)
             ' The second alias lets Pessoas be joined twice, once for the customer through
             ' CodPes_nf and once for the intermediary through CodPesIntermediario_nf. Both are
             ' INNER joins.
             colNotasFiscais.Joins.Item("PessoasIntermediario").CodPesIntermediario_nf.JoinColumn = _Pessoas.ColumnNames.Cod_pes
 
 
-            colNotasFiscais.Joins.Add(_Cidades.str.TableName, JoinParameter.enumJoinType.INNER)
-            colNotasFiscais.Joins.Item(_Cidades.str.TableName).NumCid_nf.JoinColumn = _Cidades.ColumnNames.Num_cid
+            colNotasFiscais.Joins.Add(_Cidades.TableName, JoinParameter.enumJoinType.INNER)
+            colNotasFiscais.Joins.Item(_Cidades.TableName).NumCid_nf.JoinColumn = _Cidades.ColumnNames.Num_cid
 
-            colNotasFiscais.Joins.Add(_Nacao.str.TableName, JoinParameter.enumJoinType.INNER)
+            colNotasFiscais.Joins.Add(_Nacao.Schema.TableName, JoinParameter.enumJoinType.INNER)
             ' The nation is reached through the service city's CodNacao_cid, so
             ' Servico_CodNacao_cid is the country of that city.
-            colNotasFiscais.Joins.Item(_Nacao.str.TableName).AddJoinCondition(colNotasFiscais.Joins.Item(_Cidades.str.TableName), _Cidades.Parameters.CodNacao_cid, WhereParameter.Operand.Equal).JoinColumn = _Nacao.ColumnNames.Codigo_Nacao
+            colNotasFiscais.Joins.Item(_Nacao.Schema.TableName).AddJoinCondition(colNotasFiscais.Joins.Item(_Cidades.TableName), _Cidades.Parameters.CodNacao_cid, WhereParameter.Operand.Equal).JoinColumn = _Nacao.ColumnNames.Codigo_Nacao
 
-            colNotasFiscais.Joins.Add(_Empresas.str.TableName, JoinParameter.enumJoinType.INNER)
-            colNotasFiscais.Joins.Item(_Empresas.str.TableName).Empresa_nf.JoinColumn = _Empresas.ColumnNames.Codigo_emp
+            colNotasFiscais.Joins.Add(_Empresas.TableName, JoinParameter.enumJoinType.INNER)
+            colNotasFiscais.Joins.Item(_Empresas.TableName).Empresa_nf.JoinColumn = _Empresas.ColumnNames.Codigo_emp
 
-            colNotasFiscais.Joins.Add(_CodigoServicoFiscal.str.TableName, JoinParameter.enumJoinType.INNER)
-            colNotasFiscais.Joins.Item(_CodigoServicoFiscal.str.TableName).NumCsf_nf.JoinColumn = _CodigoServicoFiscal.ColumnNames.Num_csf
+            colNotasFiscais.Joins.Add("CodigoServicoFiscal", JoinParameter.enumJoinType.INNER)
+            colNotasFiscais.Joins.Item("CodigoServicoFiscal").NumCsf_nf.JoinColumn = _CodigoServicoFiscal.ColumnNames.Num_csf
 
             If TipoCidadeExterna <> -1 Then
                 objCodigoDePara.Query.AddResultColumn(CidadeDePara.ColumnNames.CodigoExterno_Ciddp)
@@ -267,13 +267,13 @@ Partial Public Class GerNotaFiscal
                 colNotasFiscais.Joins.Add(objCodigoDePara.Query.GenerateSQL("AND"), "CidadeDePara", JoinParameter.enumJoinType.INNER, True)
                 ' The mapping is matched on the invoice's service city (Cidades via
                 ' NumCid_nf), not on the provider or customer address.
-                colNotasFiscais.Joins.Item("CidadeDePara").AddJoinCondition(colNotasFiscais.Joins.Item(_Cidades.str.TableName), _Cidades.Parameters.Num_cid, WhereParameter.Operand.Equal).JoinColumn = CidadeDePara.ColumnNames.NumCid_Ciddp
+                colNotasFiscais.Joins.Item("CidadeDePara").AddJoinCondition(colNotasFiscais.Joins.Item(_Cidades.TableName), _Cidades.Parameters.Num_cid, WhereParameter.Operand.Equal).JoinColumn = CidadeDePara.ColumnNames.NumCid_Ciddp
             End If
 
             Dim sqlPesTel As New StringBuilder
             sqlPesTel.Append("SELECT TOP 1 ddd_tel, fone_tel, pes_tel FROM PesTel")
             colNotasFiscais.Joins.Add(sqlPesTel.ToString(), "PesTel", JoinParameter.enumJoinType.INNER, True)
-            colNotasFiscais.Joins.Item("PesTel").AddJoinCondition(colNotasFiscais.Joins(_Pessoas.str.TableName), _Pessoas.Parameters.Cod_pes, WhereParameter.Operand.Equal).JoinColumn = "Pes_tel"
+            colNotasFiscais.Joins.Item("PesTel").AddJoinCondition(colNotasFiscais.Joins(_Pessoas.TableName), _Pessoas.Parameters.Cod_pes, WhereParameter.Operand.Equal).JoinColumn = "Pes_tel"
 
             ' DataCad_nflt and TipoEnvio_nflt in the result are read from this join. The copy
             ' of the table inside the NotaFiscalEnvio subquery only filters.
@@ -285,11 +285,11 @@ Partial Public Class GerNotaFiscal
             colNotasFiscais.Joins.Add("NotaFiscalLoteRPSRet", JoinParameter.enumJoinType.INNER)
             colNotasFiscais.Joins.Item("NotaFiscalLoteRPSRet").AddJoinCondition(colNotasFiscais.Joins("NotaFiscalLoteRPSNfse"), _NotaFiscalLoteRPSNfse.Parameters.Num_nflt, WhereParameter.Operand.Equal).JoinColumn = "NumNflt_nflr"
 
-            colNotasFiscais.Joins.Add(_Obras.str.TableName, JoinParameter.enumJoinType.INNER)
+            colNotasFiscais.Joins.Add(_Obras.TableName, JoinParameter.enumJoinType.INNER)
             ' Work codes are matched together with the company, so both columns form the key.
             ' The join is INNER, so an invoice without a matching work returns no row.
-            colNotasFiscais.Joins.Item(_Obras.str.TableName).Obra_nf.JoinColumn = _Obras.ColumnNames.Cod_obr
-            colNotasFiscais.Joins.Item(_Obras.str.TableName).Empresa_nf.JoinColumn = _Obras.ColumnNames.Empresa_obr
+            colNotasFiscais.Joins.Item(_Obras.TableName).Obra_nf.JoinColumn = _Obras.ColumnNames.Cod_obr
+            colNotasFiscais.Joins.Item(_Obras.TableName).Empresa_nf.JoinColumn = _Obras.ColumnNames.Empresa_obr
 
             ' Both filters are combined with AND by Load("AND"), so company and number must
             ' match together.

@@ -222,74 +222,74 @@ Partial Public Class GerNotaFiscal
 
             ' Inner join, so invoices without a send record never appear. The batch is reached
             ' only through this table, by the condition on NumNflt_nfev below.
-            NotasFiscais.Joins.Add(_NotasFiscais.Joins.NotaFiscalEnvio, JoinParameter.enumJoinType.Inner)
-            NotasFiscais.Joins(_NotasFiscais.Joins.NotaFiscalEnvio).Empresa_nf.JoinColumn = _NotaFiscalEnvio.ColumnNames.Empresa_nfev
-            NotasFiscais.Joins(_NotasFiscais.Joins.NotaFiscalEnvio).Num_nf.JoinColumn = _NotaFiscalEnvio.ColumnNames.NumNf_nfev
+            NotasFiscais.Joins.Add("NotaFiscalEnvio", JoinParameter.enumJoinType.Inner)
+            NotasFiscais.Joins("NotaFiscalEnvio").Empresa_nf.JoinColumn = _NotaFiscalEnvio.ColumnNames.Empresa_nfev
+            NotasFiscais.Joins("NotaFiscalEnvio").Num_nf.JoinColumn = _NotaFiscalEnvio.ColumnNames.NumNf_nfev
 
             ' Inner join, so an invoice with no service totals row is dropped from the result.
             ' The COALESCE calls above only cover null columns inside a row that exists.
-            NotasFiscais.Joins.Add(_NotasFiscais.Joins.NotaFiscalTotalServico, JoinParameter.enumJoinType.Inner)
-            NotasFiscais.Joins(_NotasFiscais.Joins.NotaFiscalTotalServico).Empresa_nf.JoinColumn = _NotaFiscalTotalServico.ColumnNames.Empresa_nfts
-            NotasFiscais.Joins(_NotasFiscais.Joins.NotaFiscalTotalServico).Num_nf.JoinColumn = _NotaFiscalTotalServico.ColumnNames.NumNf_nfts
+            NotasFiscais.Joins.Add("NotaFiscalTotalServico", JoinParameter.enumJoinType.Inner)
+            NotasFiscais.Joins("NotaFiscalTotalServico").Empresa_nf.JoinColumn = _NotaFiscalTotalServico.ColumnNames.Empresa_nfts
+            NotasFiscais.Joins("NotaFiscalTotalServico").Num_nf.JoinColumn = _NotaFiscalTotalServico.ColumnNames.NumNf_nfts
 
             ' Left outer join, so an invoice with no electronic service record still returns,
             ' with every _nfse column null.
-            NotasFiscais.Joins.Add(_NotasFiscais.Joins.NotaFiscalServElet, JoinParameter.enumJoinType.LeftOuter)
-            NotasFiscais.Joins(_NotasFiscais.Joins.NotaFiscalServElet).Empresa_nf.JoinColumn = _NotaFiscalServElet.ColumnNames.Empresa_nfse
-            NotasFiscais.Joins(_NotasFiscais.Joins.NotaFiscalServElet).Num_nf.JoinColumn = _NotaFiscalServElet.ColumnNames.NumNf_nfse
+            NotasFiscais.Joins.Add("NotaFiscalServElet", JoinParameter.enumJoinType.LeftOuter)
+            NotasFiscais.Joins("NotaFiscalServElet").Empresa_nf.JoinColumn = _NotaFiscalServElet.ColumnNames.Empresa_nfse
+            NotasFiscais.Joins("NotaFiscalServElet").Num_nf.JoinColumn = _NotaFiscalServElet.ColumnNames.NumNf_nfse
 
 
             ' MontaEnderecoNFSaida returns SQL text that is joined as a derived table under
             ' the EnderecoPrestador alias. Inner join, so an invoice with no provider address
             ' is dropped. TipoCidadeExterna is passed through, and the CodCidadeExterno column
             ' is read from here only when it is not -1.
-            NotasFiscais.Joins.Add(MontaEnderecoNFSaida(TipoEnderecoSaida.EmpresaEscrituracao, -1, -1, -1, TipoCidadeExterna), _NotasFiscais.Joins.EnderecoPrestador, JoinParameter.enumJoinType.Inner, True)
-            NotasFiscais.Joins(_NotasFiscais.Joins.EnderecoPrestador).Empresa_nf.JoinColumn = _EnderecoPrestador.ColumnNames.Empresa_NfEnd
-            NotasFiscais.Joins(_NotasFiscais.Joins.EnderecoPrestador).Num_nf.JoinColumn = _EnderecoPrestador.ColumnNames.NumNf_NfEnd
+            NotasFiscais.Joins.Add(MontaEnderecoNFSaida(TipoEnderecoSaida.EmpresaEscrituracao, -1, -1, -1, TipoCidadeExterna), "EnderecoPrestador", JoinParameter.enumJoinType.Inner, True)
+            NotasFiscais.Joins("EnderecoPrestador").Empresa_nf.JoinColumn = "Empresa_NfEnd"
+            NotasFiscais.Joins("EnderecoPrestador").Num_nf.JoinColumn = "NumNf_NfEnd"
 
             ' Same pattern for the customer address. This is also an inner join, so an invoice
             ' with no customer address is dropped.
-            NotasFiscais.Joins.Add(MontaEnderecoNFSaida(TipoEnderecoSaida.Destinatario, -1, -1, -1, TipoCidadeExterna), _NotasFiscais.Joins.EnderecoTomador, JoinParameter.enumJoinType.Inner, True)
-            NotasFiscais.Joins(_NotasFiscais.Joins.EnderecoTomador).Empresa_nf.JoinColumn = _EnderecoTomador.ColumnNames.Empresa_NfEnd
-            NotasFiscais.Joins(_NotasFiscais.Joins.EnderecoTomador).Num_nf.JoinColumn = _EnderecoTomador.ColumnNames.NumNf_NfEnd
+            NotasFiscais.Joins.Add(MontaEnderecoNFSaida(TipoEnderecoSaida.Destinatario, -1, -1, -1, TipoCidadeExterna), "EnderecoTomador", JoinParameter.enumJoinType.Inner, True)
+            NotasFiscais.Joins("EnderecoTomador").Empresa_nf.JoinColumn = "Empresa_NfEnd"
+            NotasFiscais.Joins("EnderecoTomador").Num_nf.JoinColumn = "NumNf_NfEnd"
 
             ' Left outer join, because an invoice may have no intermediary. All Intermediario_
             ' address columns are then null.
-            NotasFiscais.Joins.Add(MontaEnderecoNFSaida(TipoEnderecoSaida.EnderecoIntermediario, -1, -1, -1, TipoCidadeExterna), _NotasFiscais.Joins.EnderecoIntermediario, JoinParameter.enumJoinType.LeftOuter, True)
-            NotasFiscais.Joins(_NotasFiscais.Joins.EnderecoIntermediario).Empresa_nf.JoinColumn = _EnderecoIntermediario.ColumnNames.Empresa_NfEnd
-            NotasFiscais.Joins(_NotasFiscais.Joins.EnderecoIntermediario).Num_nf.JoinColumn = _EnderecoIntermediario.ColumnNames.NumNf_NfEnd
+            NotasFiscais.Joins.Add(MontaEnderecoNFSaida(TipoEnderecoSaida.EnderecoIntermediario, -1, -1, -1, TipoCidadeExterna), "EnderecoIntermediario", JoinParameter.enumJoinType.LeftOuter, True)
+            NotasFiscais.Joins("EnderecoIntermediario").Empresa_nf.JoinColumn = "Empresa_NfEnd"
+            NotasFiscais.Joins("EnderecoIntermediario").Num_nf.JoinColumn = "NumNf_NfEnd"
 
             'Trazer as informações da NotaFiscalLoteRPS, relacionada ao ultimo envio realizado
-            NotasFiscais.Joins.Add(_NotasFiscais.Joins.NotaFiscalLoteRPSNfse, JoinParameter.enumJoinType.Inner)
+            NotasFiscais.Joins.Add("NotaFiscalLoteRPSNfse", JoinParameter.enumJoinType.Inner)
             ' This condition is built against the NotaFiscalEnvio join, not against
             ' NotasFiscais, so that join has to be added first. The lookup by name needs it to
             ' exist already. Rows are tied to a batch only through NumNflt_nfev on the send
             ' record.
-            NotasFiscais.Joins(_NotasFiscais.Joins.NotaFiscalLoteRPSNfse).AddJoinCondition(NotasFiscais.Joins(_NotasFiscais.Joins.NotaFiscalEnvio), _NotaFiscalEnvio.Parameters.NumNflt_nfev, WhereParameter.Operand.Igual).JoinColumn = _NotaFiscalLoteRPS.ColumnNames.Num_nflt
+            NotasFiscais.Joins("NotaFiscalLoteRPSNfse").AddJoinCondition(NotasFiscais.Joins("NotaFiscalEnvio"), _NotaFiscalEnvio.Parameters.NumNflt_nfev, WhereParameter.Operand.Igual).JoinColumn = "Num_nflt"
 
-            NotasFiscais.Joins.Add(_NotasFiscais.Joins.NotaFiscalLoteRPSRet, JoinParameter.enumJoinType.Inner)
+            NotasFiscais.Joins.Add("NotaFiscalLoteRPSRet", JoinParameter.enumJoinType.Inner)
             ' An inner join on the batch's return data means a batch with no return row yields
             ' an empty result, even if its invoices exist. If a batch has several return rows,
             ' every invoice row is repeated once for each of them.
-            NotasFiscais.Joins(_NotasFiscais.Joins.NotaFiscalLoteRPSRet).AddJoinCondition(NotasFiscais.Joins(_NotasFiscais.Joins.NotaFiscalEnvio), _NotaFiscalEnvio.Parameters.NumNflt_nfev, WhereParameter.Operand.Igual).JoinColumn = _NotaFiscalLoteRPSRet.ColumnNames.NumNflt_nflr
+            NotasFiscais.Joins("NotaFiscalLoteRPSRet").AddJoinCondition(NotasFiscais.Joins("NotaFiscalEnvio"), _NotaFiscalEnvio.Parameters.NumNflt_nfev, WhereParameter.Operand.Igual).JoinColumn = _NotaFiscalLoteRPSRet.ColumnNames.NumNflt_nflr
 
             ''---Dados da cidade do servico ---'
-            NotasFiscais.Joins.Add(_NotasFiscais.Joins.Cidades, JoinParameter.enumJoinType.LeftOuter)
-            NotasFiscais.Joins(_NotasFiscais.Joins.Cidades).NumCid_nf.JoinColumn = _Cidades.ColumnNames.Num_cid
+            NotasFiscais.Joins.Add("Cidades", JoinParameter.enumJoinType.LeftOuter)
+            NotasFiscais.Joins("Cidades").NumCid_nf.JoinColumn = _Cidades.ColumnNames.Num_cid
 
-            NotasFiscais.Joins.Add(_NotasFiscais.Joins.Nacao, JoinParameter.enumJoinType.LeftOuter)
+            NotasFiscais.Joins.Add("Nacao", JoinParameter.enumJoinType.LeftOuter)
             ' Nacao is reached through the Cidades join, so it must follow that join. With no
             ' service city, the nation code is null as well.
-            NotasFiscais.Joins(_NotasFiscais.Joins.Nacao).AddJoinCondition(NotasFiscais.Joins(_NotasFiscais.Joins.Cidades), _Cidades.Parameters.CodNacao_cid, WhereParameter.Operand.Igual).JoinColumn = _Nacao.ColumnNames.Codigo_Nacao
+            NotasFiscais.Joins("Nacao").AddJoinCondition(NotasFiscais.Joins("Cidades"), _Cidades.Parameters.CodNacao_cid, WhereParameter.Operand.Igual).JoinColumn = _Nacao.ColumnNames.Codigo_Nacao
 
-            NotasFiscais.Joins.Add(_NotasFiscais.Joins.Pessoas, JoinParameter.enumJoinType.LeftOuter)
-            NotasFiscais.Joins(_NotasFiscais.Joins.Pessoas).CodPes_nf.JoinColumn = _Pessoas.ColumnNames.Cod_pes
+            NotasFiscais.Joins.Add("Pessoas", JoinParameter.enumJoinType.LeftOuter)
+            NotasFiscais.Joins("Pessoas").CodPes_nf.JoinColumn = _Pessoas.ColumnNames.Cod_pes
 
             ' Pessoas is already joined for the customer. The intermediary needs its own
             ' alias, PessoasIntermediario, or the two joins to the same table would clash. The
             ' False marks this as a table alias, not SQL text.
-            NotasFiscais.Joins.Add(_Pessoas.Aliases.Pessoas, _NotasFiscais.Joins.PessoasIntermediario, JoinParameter.enumJoinType.LeftOuter, False)
-            NotasFiscais.Joins(_NotasFiscais.Joins.PessoasIntermediario).CodPesIntermediario_nf.JoinColumn = _Pessoas.ColumnNames.Cod_pes
+            NotasFiscais.Joins.Add(_Pessoas.Pessoas, "PessoasIntermediario", JoinParameter.enumJoinType.LeftOuter, False)
+            NotasFiscais.Joins("PessoasIntermediario").CodPesIntermediario_nf.JoinColumn = _Pessoas.ColumnNames.Cod_pes
 
             ''** Dados sobre o codigo de cidade do Servicoo
             If (TipoCidadeExterna <> -1) Then
@@ -308,7 +308,7 @@ Partial Public Class GerNotaFiscal
                 ' returns its row, with CodCidadeExterno_NF as null. Two mappings for the same
                 ' city and type double that invoice's row. The condition reads the Cidades
                 ' join, so that join must already be added.
-                NotasFiscais.Joins("CidadeDePara").AddJoinCondition(NotasFiscais.Joins(_NotasFiscais.Joins.Cidades), _Cidades.Parameters.Num_cid, WhereParameter.Operand.Igual).JoinColumn = _CidadeDePara.ColumnNames.NumCid_Ciddp
+                NotasFiscais.Joins("CidadeDePara").AddJoinCondition(NotasFiscais.Joins("Cidades"), _Cidades.Parameters.Num_cid, WhereParameter.Operand.Igual).JoinColumn = _CidadeDePara.ColumnNames.NumCid_Ciddp
             End If
 
 
@@ -317,22 +317,22 @@ Partial Public Class GerNotaFiscal
 
             SQLPesTel.Append("SELECT TOP 1 ddd_tel, fone_tel, pes_tel FROM PesTel")
             NotasFiscais.Joins.Add(SQLPesTel.ToString, "PesTel", JoinParameter.enumJoinType.LeftOuter, True)
-            NotasFiscais.Joins("PesTel").AddJoinCondition(NotasFiscais.Joins(_NotasFiscais.Joins.Pessoas), _Pessoas.Parameters.Cod_pes, WhereParameter.Operand.Igual).JoinColumn = "Pes_tel"
+            NotasFiscais.Joins("PesTel").AddJoinCondition(NotasFiscais.Joins("Pessoas"), _Pessoas.Parameters.Cod_pes, WhereParameter.Operand.Igual).JoinColumn = "Pes_tel"
 
             ' Inner join, so an invoice whose company code has no Empresas row is dropped.
-            NotasFiscais.Joins.Add(_NotasFiscais.Joins.Empresas, JoinParameter.enumJoinType.Inner)
-            NotasFiscais.Joins(_NotasFiscais.Joins.Empresas).Empresa_nf.JoinColumn = _Empresas.ColumnNames.Codigo_emp
+            NotasFiscais.Joins.Add("Empresas", JoinParameter.enumJoinType.Inner)
+            NotasFiscais.Joins("Empresas").Empresa_nf.JoinColumn = _Empresas.ColumnNames.Codigo_emp
 
             ' Left outer join, so CodigoServico is null when the invoice has no fiscal service
             ' code.
-            NotasFiscais.Joins.Add(_NotasFiscais.Joins.CodigoServicoFiscal, JoinParameter.enumJoinType.LeftOuter)
-            NotasFiscais.Joins(_NotasFiscais.Joins.CodigoServicoFiscal).NumCsf_nf.JoinColumn = _CodigoServicoFiscal.ColumnNames.Num_csf
+            NotasFiscais.Joins.Add("CodigoServicoFiscal", JoinParameter.enumJoinType.LeftOuter)
+            NotasFiscais.Joins("CodigoServicoFiscal").NumCsf_nf.JoinColumn = _CodigoServicoFiscal.ColumnNames.Num_csf
 
-            NotasFiscais.Joins.Add(_NotasFiscais.Joins.Obras, JoinParameter.enumJoinType.LeftOuter)
+            NotasFiscais.Joins.Add("Obras", JoinParameter.enumJoinType.LeftOuter)
             ' Works are matched on both work code and company. The same work code under
             ' another company does not match.
-            NotasFiscais.Joins(_NotasFiscais.Joins.Obras).Obra_nf.JoinColumn = _Obras.ColumnNames.Cod_obr
-            NotasFiscais.Joins(_NotasFiscais.Joins.Obras).Empresa_nf.JoinColumn = _Obras.ColumnNames.Empresa_obr
+            NotasFiscais.Joins("Obras").Obra_nf.JoinColumn = _Obras.ColumnNames.Cod_obr
+            NotasFiscais.Joins("Obras").Empresa_nf.JoinColumn = _Obras.ColumnNames.Empresa_obr
 
             ' The batch filter is applied to the NotaFiscalLoteRPSNfse alias and sent as an
             ' Int parameter. Only invoices whose send record points to Num_nflt are returned.

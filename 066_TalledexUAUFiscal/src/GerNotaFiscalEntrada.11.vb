@@ -103,7 +103,7 @@ Partial Public Class GerNotaFiscalEntrada
             ' into commas before Dbl converts it.
             objNotaFiscalEntrada.infoNotasFiscaisEnt.ValorTotNota_nfe = MetodosGerais.Dbl(NotaFiscalInfo.NFSeImportada.NotaFiscalValServicos_nfse.Replace(".", ","))
 
-            objNotaFiscalEntrada.infoNotasFiscaisEnt.Tipo_nfe = TipoNF.Normal
+            objNotaFiscalEntrada.infoNotasFiscaisEnt.Tipo_nfe = TipoNF.Servico
 
             ' This is a short date string in the current culture. DataSaiEnt_nfe further down
             ' is set to today as a Date.

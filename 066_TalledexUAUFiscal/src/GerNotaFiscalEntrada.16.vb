@@ -245,7 +245,7 @@ Partial Public Class GerNotaFiscalEntrada
 					' The CSRF flag is set only when the tax is CSRF and a positive tax number
 					' exists. A CSRF type without a number keeps the value without minimum but
 					' never joins the combined test.
-					If validacao.SeCodigoImpostoCSRF(objConfigImpostosCodigoServico.TipoImposto_PIS) Then
+					If validacao.SeCodigoImpostoCSRF(CByte(objConfigImpostosCodigoServico.TipoImposto_PIS)) Then
 						'Grava o Nro de Imposto PIS para Serviço
 						If Not IsNothing(objConfigImpostosCodigoServico.NumCimpPIS_csf) And objConfigImpostosCodigoServico.NumCimpPIS_csf > 0 Then
 							boolSeCSRFPIS = True
@@ -283,7 +283,7 @@ Partial Public Class GerNotaFiscalEntrada
 					'Valida COFINS - CSRF
 					boolSeCSRFCOFINS = False
 
-					If validacao.SeCodigoImpostoCSRF(objConfigImpostosCodigoServico.TipoImposto_COFINS) Then
+					If validacao.SeCodigoImpostoCSRF(CByte(objConfigImpostosCodigoServico.TipoImposto_COFINS)) Then
 						'Grava o Nro de Imposto COFINS
 						If Not IsNothing(objConfigImpostosCodigoServico.NumCimpCOFINS_csf) And objConfigImpostosCodigoServico.NumCimpCOFINS_csf > 0 Then
 							boolSeCSRFCOFINS = True
@@ -321,7 +321,7 @@ Partial Public Class GerNotaFiscalEntrada
 					'Valida CSLL - CSRF
 					boolSeCSRFCSLL = False
 
-					If validacao.SeCodigoImpostoCSRF(objConfigImpostosCodigoServico.TipoImposto_CSLL) Then
+					If validacao.SeCodigoImpostoCSRF(CByte(objConfigImpostosCodigoServico.TipoImposto_CSLL)) Then
 						' Grava o Nro de Imposto CSLL para Serviço
 						If Not IsNothing(objConfigImpostosCodigoServico.NumCimpCSLL_csf) And objConfigImpostosCodigoServico.NumCimpCSLL_csf > 0 Then
 							boolSeCSRFCSLL = True

@@ -323,9 +323,9 @@ Partial Public Class GerNotaFiscalEntrada
                 ' AtualizarVinculos right after.
                 Dim idTransacao = String.Format("NotasFiscaisEnt {0}", DTONotaFiscalEntrada.infoNotasFiscaisEnt.Num_nfe).ToUpper()
 
-                gerAnexo.InserirComentario(GerAnexo.TipoComentario.Transacao, idTransacao, "Nota fiscal de entrada gerada pela API /ProcessoPagamento/GerarNotaFiscal.",
-                                           Now, usuarioLogado.ToUpper(), empresa, , CInt(GerAnexo.TipoSelecaoComentario.SOMENTE_EU))
-                gerAnexo.AtualizarVinculos(GerAnexo.TipoAnexo.ComentarioTransacao, idTransacao, empresa, True) 'indica que VÁ TRABALHAR COM TODOS AS EMPRESAS DISPONÍVEIS DO USUÁRIO
+                gerAnexo.InserirComentario(GerAnexo.TipoComentario.Interna, idTransacao, "Nota fiscal de entrada gerada pela API /ProcessoPagamento/GerarNotaFiscal.",
+                                           Now, usuarioLogado.ToUpper(), empresa, , CInt(GerAnexo.TipoSelecaoComentario.Usuario))
+                gerAnexo.AtualizarVinculos(GerAnexo.TipoAnexo.Comentario, idTransacao, empresa, True) 'indica que VÁ TRABALHAR COM TODOS AS EMPRESAS DISPONÍVEIS DO USUÁRIO
 
                 If Not String.IsNullOrEmpty(nomeArquivo) And Not String.IsNullOrEmpty(caminhoOrigemArquivoLocal) Then
                     ' The file is placed before its path is recorded, so a failure in

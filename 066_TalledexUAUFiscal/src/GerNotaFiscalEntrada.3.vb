@@ -294,17 +294,17 @@ Partial Public Class GerNotaFiscalEntrada
                                                   infoNotaEntrada.infoNotasFiscaisEnt.Num_nfe).ToUpper()
 
                 'Inserir comentário padrão
-                Anexo.InserirComentario(GerAnexo.TipoComentario.Sistema,
+                Anexo.InserirComentario(GerAnexo.TipoComentario.Interna,
                                          TituloComentario,
                                          $"Nota fiscal de entrada gerada pela {origem}.",
                                          Now,
                                          Sistema.UAUInfra.ContextoSeguranca.UsuarioUAU.ToUpper(),
                                          empresa,
                                          Nothing,
-                                         GerAnexo.TipoSelecaoComentario.Todos,
+                                         GerAnexo.TipoSelecaoComentario.Grupo,
                                          Nothing)
 
-                Anexo.AtualizarVinculos(GerAnexo.TipoAnexo.NotasFiscaisEnt, TituloComentario, CStr(empresa), True)
+                Anexo.AtualizarVinculos(GerAnexo.TipoAnexo.Comentario, TituloComentario, CStr(empresa), True)
             End If
 
         Next infoProcessoPagto
@@ -363,17 +363,17 @@ Partial Public Class GerNotaFiscalEntrada
             TituloComentario = String.Format("NotasFiscaisEnt {0}",
                                                   infoNotaEntrada.infoNotasFiscaisEnt.Num_nfe).ToUpper()
             'Inserir comentário padrão
-            Anexo.InserirComentario(GerAnexo.TipoComentario.Sistema,
+            Anexo.InserirComentario(GerAnexo.TipoComentario.Interna,
                                          TituloComentario,
                                          "Nota fiscal de entrada gerada pela distribuição de lucro e dividendos.",
                                          Now,
                                          Sistema.UAUInfra.ContextoSeguranca.UsuarioUAU.ToUpper(),
                                          empresa,
                                          Nothing,
-                                         GerAnexo.TipoSelecaoComentario.Todos,
+                                         GerAnexo.TipoSelecaoComentario.Grupo,
                                          Nothing)
 
-            Anexo.AtualizarVinculos(GerAnexo.TipoAnexo.NotasFiscaisEnt, TituloComentario, CStr(empresa), True)
+            Anexo.AtualizarVinculos(GerAnexo.TipoAnexo.Comentario, TituloComentario, CStr(empresa), True)
         End If
 
         Return resultadoOperacao

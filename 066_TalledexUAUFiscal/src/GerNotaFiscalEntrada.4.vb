@@ -157,7 +157,7 @@ Partial Public Class GerNotaFiscalEntrada
                         Chave = String.Format("NotasFiscaisEnt {0}", .infoNotasFiscaisEnt.Num_nfe).ToUpper
                         ' The comment is written before the commit, so a rollback of this
                         ' transaction also covers it.
-                        GerAnexo.InserirComentario(GerAnexo.TipoComentario.MovimentoFix, Chave, "Nota fiscal de entrada gerada pela importação de planilha.", Now, loginUsrLogado.ToUpper, .infoNotasFiscaisEnt.Empresa_nfe,  ,  ,  )
+                        GerAnexo.InserirComentario(GerAnexo.TipoComentario.Interna, Chave, "Nota fiscal de entrada gerada pela importação de planilha.", Now, loginUsrLogado.ToUpper, .infoNotasFiscaisEnt.Empresa_nfe,  ,  ,  )
 
                         transaction.CommitTransaction()
                     Else
@@ -203,7 +203,7 @@ Partial Public Class GerNotaFiscalEntrada
         Dim reposObras As New Obras
         Dim gerObras As New GerObras
         Dim gerPermissao As New GerPermissoes
-        Dim validaPermissao As New Seguranca.ValidadePermissao
+        Dim validaPermissao As New Comp.Seguranca.ValidadePermissao
 
 
         Try
@@ -219,7 +219,7 @@ Partial Public Class GerNotaFiscalEntrada
             If Not String.IsNullOrEmpty(mensErro) Then Return mensErro
 
             ' The user needs the Cadastrar permission on CLDOCFISC for this company and site.
-            mensErro = gerPermissao.UsuarioPossuiPermissao(loginUsrLogado, empresa, obra, "CLDOCFISC", EnumPermissaoUAU.Cadastrar).MensValidacao
+            mensErro = gerPermissao.UsuarioPossuiPermissao(loginUsrLogado, empresa, obra, "CLDOCFISC", EnumPermissaoUAU.Inclusao).MensValidacao
             If Not String.IsNullOrEmpty(mensErro) Then Return mensErro
 
             If Not processoPagto.ExisteProcessoPorChave(empresa, obra, numeroProcesso) Then

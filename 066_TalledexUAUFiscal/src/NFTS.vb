@@ -71,8 +71,8 @@ Public Class RegTipo1
 		Tipo = New LayoutRegistro(1, "Tipo", "Tipo de registro.", True, 1, 0, 1, 1, LayoutRegistro.TipoCampo.Alfanumerico)
 		VersaoArquivo = New LayoutRegistro(2, "Versão", "Indica a versão do layout a ser utilizada.", True, 3, 0, 2, 4, LayoutRegistro.TipoCampo.Alfanumerico)
 		InscricaoMunicipal = New LayoutRegistro(3, "InscricaoMunicipal", "Inscrição municipal do Tomador ou Intermediário a que se refere o arquivo.", True, 8, 0, 5, 12, LayoutRegistro.TipoCampo.Alfanumerico)
-		DataInicio = New LayoutRegistro(4, "DataInicio", "Data Inicial", True, 8, 0, 13, 20, LayoutRegistro.TipoCampo.CampoData)
-		DataFinal = New LayoutRegistro(5, "DataFinal", "Data Final", True, 8, 0, 21, 28, LayoutRegistro.TipoCampo.CampoData)
+		DataInicio = New LayoutRegistro(4, "DataInicio", "Data Inicial", True, 8, 0, 13, 20, LayoutRegistro.TipoCampo.Data)
+		DataFinal = New LayoutRegistro(5, "DataFinal", "Data Final", True, 8, 0, 21, 28, LayoutRegistro.TipoCampo.Data)
 	End Sub
 
 #Region "Propriedades"

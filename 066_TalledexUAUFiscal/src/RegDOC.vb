@@ -43,10 +43,10 @@ Public Class RegDOC
         ' Eight characters fit AAAAMMDD as 4 + 2 + 2, so DEmi spans 43 to 50 and DOpe 51 to
         ' 58.
         DEmi = New LayoutRegistro(9, "DEmi", "Data da emissão. Informar no formato AAAAMMDD.",
-                                    True, 8, 0, 43, 50, LayoutRegistro.TipoCampo.DtAAAAMMDD)
+                                    True, 8, 0, 43, 50, LayoutRegistro.TipoCampo.Data)
 
         DOpe = New LayoutRegistro(10, "DOpe", "Data da operação (entrada ou saída) do documento fiscal. Deverá ser igual ou posterior a data de emissão.",
-                                    True, 8, 0, 51, 58, LayoutRegistro.TipoCampo.DtAAAAMMDD)
+                                    True, 8, 0, 51, 58, LayoutRegistro.TipoCampo.Data)
 
         Fret = New LayoutRegistro(11, "Fret", "Tipo de Frete: 1 - CIF 2 - FOB",
                                     False, 1, 0, 59, 59, LayoutRegistro.TipoCampo.Alfanumerico)

@@ -9,9 +9,9 @@ Public Class RegFIM
     Public Sub New()
         Me.Nivel = 2
         Me.TipoReg = "FIM"
-        Tipo = New LayoutRegistro(1, "Tipo", "Texto fixo contendo 'FIM'.", True, 3, 0, 1, 3, LayoutRegistro.TipoCampo.Texto)
-        IE = New LayoutRegistro(2, "IE", "Inscrição estadual do estabelecimento no Ceará (CGF).", True, 9, 0, 4, 12, LayoutRegistro.TipoCampo.Numero)
-        linh = New LayoutRegistro(3, "linh", "úmero de linhas do contribuinte", True, 10, 0, 13, 22, LayoutRegistro.TipoCampo.Numero)
+        Tipo = New LayoutRegistro(1, "Tipo", "Texto fixo contendo 'FIM'.", True, 3, 0, 1, 3, LayoutRegistro.TipoCampo.Alfanumerico)
+        IE = New LayoutRegistro(2, "IE", "Inscrição estadual do estabelecimento no Ceará (CGF).", True, 9, 0, 4, 12, LayoutRegistro.TipoCampo.Numerico)
+        linh = New LayoutRegistro(3, "linh", "úmero de linhas do contribuinte", True, 10, 0, 13, 22, LayoutRegistro.TipoCampo.Numerico)
     End Sub
     Public Property Nivel As Integer Implements IRegistroBase.Nivel
     Public Property TipoReg As String Implements IRegistroBase.TipoReg

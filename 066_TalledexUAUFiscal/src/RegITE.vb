@@ -15,7 +15,7 @@ Public Class RegITE
   ''' </summary>
   Public Property TipoReg As String = "ITE" Implements Comp.IRegistroBase.TipoReg
 
-  Public Property Tipo As New LayoutRegistro(1, "Tipo", "Texto fixo contendo 'ITE'", True, 3, 0, 1, 3, LayoutRegistro.TipoCampo.Texto)
+  Public Property Tipo As New LayoutRegistro(1, "Tipo", "Texto fixo contendo 'ITE'", True, 3, 0, 1, 3, LayoutRegistro.TipoCampo.Alfanumerico)
   ''' <summary>
   ''' Item has 4 positions (4 to 7), so numbering that starts at 0001 can reach at most 9999.
   ''' </summary>
@@ -23,7 +23,7 @@ Public Class RegITE
   ''' <summary>
   ''' Codi spans 8 + 30 - 1 = 37. The code must also appear in a PRD record.
   ''' </summary>
-  Public Property Codi As New LayoutRegistro(3, "Codi", "Código do produto ou serviço do item. Deverá estar relacionado no registro PRD. ", True, 30, 0, 8, 37, LayoutRegistro.TipoCampo.Texto)
+  Public Property Codi As New LayoutRegistro(3, "Codi", "Código do produto ou serviço do item. Deverá estar relacionado no registro PRD. ", True, 30, 0, 8, 37, LayoutRegistro.TipoCampo.Alfanumerico)
   ''' <summary>
   ''' Qtde has 17 positions, 8 of them decimal places. VrUn, Desc and Acre use 6 decimals and the
   ''' tax amounts use 2, so precision differs by field.
@@ -31,9 +31,9 @@ Public Class RegITE
   Public Property Qtde As New LayoutRegistro(4, "Qtde", "Quantidade do produto considerando a unidade informada no registro PRD.", False, 17, 8, 38, 54, LayoutRegistro.TipoCampo.Numerico)
   Public Property VrUn As New LayoutRegistro(5, "VrUn", "Valor unitário do item, considerando a unidade informada no registro PRD.", False, 15, 6, 55, 69, LayoutRegistro.TipoCampo.Numerico)
   ''' <summary>
-  ''' CST is Texto even though it holds a code, so it is not treated as a number.
+  ''' CST is Alfanumerico even though it holds a code, so it is not treated as a number.
   ''' </summary>
-  Public Property CST As New LayoutRegistro(6, "CST", "Código Situação Tributária para os documentos fiscais de saídas. Combinação das tabelas 16 e 17, exceto no caso do documento fiscal ser cupom, quando deve ser preenchido, vide tabela 18.", False, 3, 0, 70, 72, LayoutRegistro.TipoCampo.Texto)
+  Public Property CST As New LayoutRegistro(6, "CST", "Código Situação Tributária para os documentos fiscais de saídas. Combinação das tabelas 16 e 17, exceto no caso do documento fiscal ser cupom, quando deve ser preenchido, vide tabela 18.", False, 3, 0, 70, 72, LayoutRegistro.TipoCampo.Alfanumerico)
   Public Property BCIc As New LayoutRegistro(7, "BCIc", "Valor da base de cálculo do ICMS normal.", False, 13, 2, 73, 85, LayoutRegistro.TipoCampo.Numerico)
   Public Property ICMS As New LayoutRegistro(8, "ICMS", "Valor do ICMS Normal.", False, 13, 2, 86, 98, LayoutRegistro.TipoCampo.Numerico)
   Public Property BCSu As New LayoutRegistro(9, "BCSu", "Valor da base de cálculo referente a substituição tributária.", False, 13, 2, 99, 111, LayoutRegistro.TipoCampo.Numerico)

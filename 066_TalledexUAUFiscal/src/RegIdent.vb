@@ -25,7 +25,7 @@ Public Class RegIdent
                                                "TipoRegistro",
                                                "Valor Fixo: 0100",
                                                 True,
-                                                4, 0, 1, 4, LayoutRegistro.TipoCampo.Texto)
+                                                4, 0, 1, 4, LayoutRegistro.TipoCampo.Alfanumerico)
 
     ''' <summary>
     ''' The number is fixed, and its 15 characters fill columns 5 to 19 exactly. A shorter value
@@ -35,7 +35,7 @@ Public Class RegIdent
                                                            "NumSeqDeclaracao",
                                                            "Valor Fixo: 000000000000001",
                                                            True,
-                                                           15, 0, 5, 19, LayoutRegistro.TipoCampo.Texto)
+                                                           15, 0, 5, 19, LayoutRegistro.TipoCampo.Alfanumerico)
 
     ''' <summary>
     ''' This field is 8 columns wide. A registration number longer than 8 characters does not fit in
@@ -45,7 +45,7 @@ Public Class RegIdent
                                                             "InscricaoEstadual",
                                                             "Inscrição Estadual",
                                                             True,
-                                                            8, 0, 20, 27, LayoutRegistro.TipoCampo.Texto)
+                                                            8, 0, 20, 27, LayoutRegistro.TipoCampo.Alfanumerico)
 
 
     ''' <summary>
@@ -55,7 +55,7 @@ Public Class RegIdent
                                                         "AnoReferencia",
                                                         "Formato: AAAA (Ex.: 2009)",
                                                         True,
-                                                        4, 0, 28, 31, LayoutRegistro.TipoCampo.Texto)
+                                                        4, 0, 28, 31, LayoutRegistro.TipoCampo.Alfanumerico)
 
     ''' <summary>
     ''' The single-character flags use one column each. Only the codes listed in the description are
@@ -65,7 +65,7 @@ Public Class RegIdent
                                                           "DecRetificadora",
                                                           "S = Sim; N = Não",
                                                           True,
-                                                          1, 0, 32, 32, LayoutRegistro.TipoCampo.Formatado)
+                                                          1, 0, 32, 32, LayoutRegistro.TipoCampo.Alfanumerico)
 
 
     ''' <summary>
@@ -76,14 +76,14 @@ Public Class RegIdent
                                                                  "RegContribuinteAnoBase",
                                                                  "A = Ambos;N = Normal, Estimativa e Outros;S = Simples Nacional",
                                                                  True,
-                                                                 1, 0, 33, 33, LayoutRegistro.TipoCampo.Formatado)
+                                                                 1, 0, 33, 33, LayoutRegistro.TipoCampo.Alfanumerico)
 
 
     Public Property TipoPessoa As New LayoutRegistro(7,
                                                      "TipoPessoa",
                                                      "J = Jurídica, F = Física",
                                                      True,
-                                                     1, 0, 34, 34, LayoutRegistro.TipoCampo.Formatado)
+                                                     1, 0, 34, 34, LayoutRegistro.TipoCampo.Alfanumerico)
 
 
     ''' <summary>
@@ -94,7 +94,7 @@ Public Class RegIdent
                                                               "CnpjCpfContribuinte",
                                                               "CNPJ/CPF do Contribuinte",
                                                               True,
-                                                              14, 0, 35, 48, LayoutRegistro.TipoCampo.Texto)
+                                                              14, 0, 35, 48, LayoutRegistro.TipoCampo.Alfanumerico)
 
     ''' <summary>
     ''' The three name fields for taxpayer, legal representative and accountant are each 64 wide.
@@ -104,13 +104,13 @@ Public Class RegIdent
                                                                   "RazaoSocialContribuinte",
                                                                   "Razão Social do Contribuinte",
                                                                   True,
-                                                                  64, 0, 49, 112, LayoutRegistro.TipoCampo.Formatado)
+                                                                  64, 0, 49, 112, LayoutRegistro.TipoCampo.Alfanumerico)
 
     Public Property CorreioEletContribuinte As New LayoutRegistro(10,
                                                                   "CorreioEletContribuinte",
                                                                   "Correio Eletrônico do Contribuinte",
                                                                   True,
-                                                                  40, 0, 113, 152, LayoutRegistro.TipoCampo.Formatado)
+                                                                  40, 0, 113, 152, LayoutRegistro.TipoCampo.Alfanumerico)
 
     ''' <summary>
     ''' Each contact block pairs a 4-column area code with an 8-column number. The taxpayer phone is
@@ -120,31 +120,31 @@ Public Class RegIdent
                                                           "DDDContribuinte",
                                                           "DDD do Contribuinte",
                                                           True,
-                                                          4, 0, 153, 156, LayoutRegistro.TipoCampo.Formatado)
+                                                          4, 0, 153, 156, LayoutRegistro.TipoCampo.Alfanumerico)
 
     Public Property TelContribuinte As New LayoutRegistro(12,
                                                           "TelContribuinte",
                                                           "Telefone do Contribuinte",
                                                           True,
-                                                          8, 0, 157, 164, LayoutRegistro.TipoCampo.Formatado)
+                                                          8, 0, 157, 164, LayoutRegistro.TipoCampo.Alfanumerico)
 
     Public Property DDDFaxContribuinte As New LayoutRegistro(13,
                                                              "DDDFaxContribuinte",
                                                              "DDD do Fax do Contribuinte",
                                                              True,
-                                                             4, 0, 165, 168, LayoutRegistro.TipoCampo.Formatado)
+                                                             4, 0, 165, 168, LayoutRegistro.TipoCampo.Alfanumerico)
 
     Public Property FaxContribuinte As New LayoutRegistro(14,
                                                           "FaxContribuinte",
                                                           "Fax do Contribuinte",
                                                           True,
-                                                          8, 0, 169, 176, LayoutRegistro.TipoCampo.Formatado)
+                                                          8, 0, 169, 176, LayoutRegistro.TipoCampo.Alfanumerico)
 
     Public Property CodLocalidadeContribuinte As New LayoutRegistro(15,
                                                                     "CodLocalidadeContribuinte",
                                                                     "Código da Localidade do Contribuinte",
                                                                     True,
-                                                                    8, 0, 177, 184, LayoutRegistro.TipoCampo.Texto)
+                                                                    8, 0, 177, 184, LayoutRegistro.TipoCampo.Alfanumerico)
 
     ''' <summary>
     ''' The legal representative's block starts right after the locality code ends at 184. It spans
@@ -154,19 +154,19 @@ Public Class RegIdent
                                                                  "NomeRepresentanteLegal",
                                                                  "Nome do Representante Legal",
                                                                  True,
-                                                                 64, 0, 185, 248, LayoutRegistro.TipoCampo.Formatado)
+                                                                 64, 0, 185, 248, LayoutRegistro.TipoCampo.Alfanumerico)
 
     Public Property DDDRepresentanteLegal As New LayoutRegistro(17,
                                                                 "DDDRepresentanteLegal",
                                                                 "DDD Representante Legal",
                                                                 True,
-                                                                4, 0, 249, 252, LayoutRegistro.TipoCampo.Formatado)
+                                                                4, 0, 249, 252, LayoutRegistro.TipoCampo.Alfanumerico)
 
     Public Property TelRepresentanteLegal As New LayoutRegistro(18,
                                                                 "TelRepresentanteLegal",
                                                                 "Telefone do Representante Legal",
                                                                 True,
-                                                                8, 0, 253, 260, LayoutRegistro.TipoCampo.Formatado)
+                                                                8, 0, 253, 260, LayoutRegistro.TipoCampo.Alfanumerico)
 
     ''' <summary>
     ''' The description marks the accountant as optional, but the mandatory flag is still True. Pass
@@ -176,19 +176,19 @@ Public Class RegIdent
                                                            "NomeContabilista",
                                                            "Nome do Contabilista (se houver)",
                                                            True,
-                                                           64, 0, 261, 324, LayoutRegistro.TipoCampo.Formatado)
+                                                           64, 0, 261, 324, LayoutRegistro.TipoCampo.Alfanumerico)
 
     Public Property DDDContabilista As New LayoutRegistro(20,
                                                           "DDDContabilista",
                                                           "DDD Contabilista",
                                                           True,
-                                                          4, 0, 325, 328, LayoutRegistro.TipoCampo.Formatado)
+                                                          4, 0, 325, 328, LayoutRegistro.TipoCampo.Alfanumerico)
 
     Public Property TelContabilista As New LayoutRegistro(21,
                                                           "TelContabilista",
                                                           "Telefone do Contabilista",
                                                           True,
-                                                          8, 0, 329, 336, LayoutRegistro.TipoCampo.Formatado)
+                                                          8, 0, 329, 336, LayoutRegistro.TipoCampo.Alfanumerico)
 
     ''' <summary>
     ''' Columns 337 to 355 hold the closure data. That is one flag, a 14-column date, and four more
@@ -198,7 +198,7 @@ Public Class RegIdent
                                                             "DecBaixaInscricao",
                                                             "Declaração de Baixa de Inscrição. S = Sim; N = Não",
                                                             True,
-                                                            1, 0, 337, 337, LayoutRegistro.TipoCampo.Formatado)
+                                                            1, 0, 337, 337, LayoutRegistro.TipoCampo.Alfanumerico)
 
     ''' <summary>
     ''' This field is 14 columns wide. The layout does not fix the date format; it only reserves
@@ -208,7 +208,7 @@ Public Class RegIdent
                                                                "DataEncerramentoAtiv",
                                                                "Data de Encerramento das Atividades",
                                                                True,
-                                                               14, 0, 338, 351, LayoutRegistro.TipoCampo.Formatado)
+                                                               14, 0, 338, 351, LayoutRegistro.TipoCampo.Alfanumerico)
 
     ''' <summary>
     ''' The next four flags refer to the "Ficha Receita Bruta Mensal" named in their descriptions.
@@ -218,25 +218,25 @@ Public Class RegIdent
                                                            "EstabUnicoEstado",
                                                            "Estabelecimento Principal ou Único no Estado (Ficha Receita Bruta Mensal). S = Sim; N = Não",
                                                            True,
-                                                           1, 0, 352, 352, LayoutRegistro.TipoCampo.Formatado)
+                                                           1, 0, 352, 352, LayoutRegistro.TipoCampo.Alfanumerico)
 
     Public Property EstabUnicoNacional As New LayoutRegistro(25,
                                                              "EstabUnicoNacional",
                                                              "Estabelecimento único em território nacional (Ficha Receita Bruta Mensal). S = Sim; N = Não",
                                                              True,
-                                                             1, 0, 353, 353, LayoutRegistro.TipoCampo.Formatado)
+                                                             1, 0, 353, 353, LayoutRegistro.TipoCampo.Alfanumerico)
 
     Public Property EstabSemReceitaAnoBase As New LayoutRegistro(26,
                                                                  "EstabSemReceitaAnoBase",
                                                                  "Estabelecimento sem receita no ano-base (Ficha Receita Bruta Mensal). S = Sim; N = Não",
                                                                  True,
-                                                                 1, 0, 354, 354, LayoutRegistro.TipoCampo.Formatado)
+                                                                 1, 0, 354, 354, LayoutRegistro.TipoCampo.Alfanumerico)
 
     Public Property EmpSemReceitaAnoBase As New LayoutRegistro(27,
                                                                "EmpSemReceitaAnoBase",
                                                                "Empresa sem receita no ano-base (Ficha Receita Bruta Mensal). S = Sim; N = Não",
                                                                True,
-                                                               1, 0, 355, 355, LayoutRegistro.TipoCampo.Formatado)
+                                                               1, 0, 355, 355, LayoutRegistro.TipoCampo.Alfanumerico)
 
     ''' <summary>
     ''' This is the last field, and its end column of 360 sets the total record width. Any field
@@ -246,7 +246,7 @@ Public Class RegIdent
                                                    "NumLinha",
                                                    "Número da linha",
                                                    True,
-                                                   5, 0, 356, 360, LayoutRegistro.TipoCampo.Texto)
+                                                   5, 0, 356, 360, LayoutRegistro.TipoCampo.Alfanumerico)
 
 
 End Class

@@ -15,12 +15,12 @@ Public Class RegPRD
     Public Sub New()
         Nivel = 2
         TipoReg = "PRD"
-        Tipo = New LayoutRegistro(1, "Tipo", "Texto fixo contendo 'PRD'.", True, 3, 0, 1, 3, LayoutRegistro.TipoCampo.TEXTO)
-        Codi = New LayoutRegistro(2, "Codi", "Código do produto ou serviço da forma como é armazenada no sistema do estabelecimento. Não pode haver reutilização de código.", True, 30, 0, 4, 33, LayoutRegistro.TipoCampo.TEXTO)
-        Desc = New LayoutRegistro(3, "Desc", "Descrição do produto ou serviço.", True, 60, 0, 34, 93, LayoutRegistro.TipoCampo.NUMERO)
-        Unid = New LayoutRegistro(4, "Unid", "Unidade do produto, vide tabela 20.", True, 2, 0, 94, 95, LayoutRegistro.TipoCampo.TEXTO)
-        TpPr = New LayoutRegistro(5, "TpPr", "Tipo do produto/serviço: 1 - Mercadoria, 2 - Serviço com incidência de ICMS, 3 - Serviço sem incidência de ICMS", True, 1, 0, 96, 96, LayoutRegistro.TipoCampo.NUMERO)
-        NCM = New LayoutRegistro(6, "NCM", "Codificação da Nomenclatura Comum do Mercosul. Este campo é obrigatório para todos os estabelecimentos que recolhem IPI, ficando opcional para os demais estabelecimentos.", True, 20, 0, 97, 116, LayoutRegistro.TipoCampo.TEXTO)
+        Tipo = New LayoutRegistro(1, "Tipo", "Texto fixo contendo 'PRD'.", True, 3, 0, 1, 3, LayoutRegistro.TipoCampo.Alfanumerico)
+        Codi = New LayoutRegistro(2, "Codi", "Código do produto ou serviço da forma como é armazenada no sistema do estabelecimento. Não pode haver reutilização de código.", True, 30, 0, 4, 33, LayoutRegistro.TipoCampo.Alfanumerico)
+        Desc = New LayoutRegistro(3, "Desc", "Descrição do produto ou serviço.", True, 60, 0, 34, 93, LayoutRegistro.TipoCampo.Numerico)
+        Unid = New LayoutRegistro(4, "Unid", "Unidade do produto, vide tabela 20.", True, 2, 0, 94, 95, LayoutRegistro.TipoCampo.Alfanumerico)
+        TpPr = New LayoutRegistro(5, "TpPr", "Tipo do produto/serviço: 1 - Mercadoria, 2 - Serviço com incidência de ICMS, 3 - Serviço sem incidência de ICMS", True, 1, 0, 96, 96, LayoutRegistro.TipoCampo.Numerico)
+        NCM = New LayoutRegistro(6, "NCM", "Codificação da Nomenclatura Comum do Mercosul. Este campo é obrigatório para todos os estabelecimentos que recolhem IPI, ficando opcional para os demais estabelecimentos.", True, 20, 0, 97, 116, LayoutRegistro.TipoCampo.Alfanumerico)
     End Sub
 
     Public Property Nivel As Integer Implements IRegistroBase.Nivel

@@ -84,7 +84,7 @@ Public Class Reg00
         Tipo = New LayoutRegistro(1, "Tipo", "Texto fixo contendo '00'", True, 2, 0, 1, 2, LayoutRegistro.TipoCampo.Numerico)
         TipoPessoa = New LayoutRegistro(2, "TipoPessoa", " 1 - PF ou 2 - PJ", True, 1, 0, 3, 3, LayoutRegistro.TipoCampo.Numerico)
         CpfCnpj = New LayoutRegistro(3, "CpfCnpj", "CPF ou CNPJ", True, 14, 0, 4, 17, LayoutRegistro.TipoCampo.Numerico)
-        RazaoSocial = New LayoutRegistro(4, "RazaoSocial", "Razão social", True, 100, 0, 18, 117, LayoutRegistro.TipoCampo.String)
+        RazaoSocial = New LayoutRegistro(4, "RazaoSocial", "Razão social", True, 100, 0, 18, 117, LayoutRegistro.TipoCampo.Alfanumerico)
         MatrizFilial = New LayoutRegistro(5, "MatrizFilial", "1 - Matriz ou 2 - filial", True, 1, 0, 118, 118, LayoutRegistro.TipoCampo.Numerico)
         Ano = New LayoutRegistro(6, "Ano", "Ano de referência", True, 4, 0, 119, 122, LayoutRegistro.TipoCampo.Numerico)
         Mes = New LayoutRegistro(7, "Mes", "Mês de referência", True, 2, 0, 123, 124, LayoutRegistro.TipoCampo.Numerico)

@@ -98,7 +98,7 @@ Public Class ComentarioRemessa
 
                     ' Empresa must hold a number, or CInt throws.
                     oAnexo.InserirComentario(Talledex.UAU.Comp.GerAnexo.TipoComentario.MGS_ANX_COMENTARIO_PARCELA_REMESSA, comentario, viewComentario.ToString, Now, usuario, CInt(item.Empresa))
-                    oAnexo.AtualizarVinculos(Talledex.UAU.Comp.GerAnexo.TipoAnexo.Coment_Rec, comentario, item.Empresa, True)
+                    oAnexo.AtualizarVinculos(Talledex.UAU.Comp.GerAnexo.TipoAnexo.Comentario, comentario, item.Empresa, True)
 
                 Next
 

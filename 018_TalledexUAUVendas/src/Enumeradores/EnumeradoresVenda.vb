@@ -161,6 +161,9 @@ Public Class EnumeradoresVenda
         <XmlEnum("3")> TransacaoFinanceira = 3
         <XmlEnum("4")> Revenda = 4
         <XmlEnum("5")> AluguelShopping = 5
+        <XmlIgnore()> NaoInformado = -1
+        <XmlEnum("6")> VendaFinanciada = 6
+        <XmlEnum("8")> VendaDePermuta = 8
 
     End Enum
 
@@ -187,6 +190,7 @@ Public Class EnumeradoresVenda
     Public Enum OrigemCusta
         <XmlEnum("0")> Obra = 0
         <XmlEnum("1")> Administracao = 1
+        <XmlIgnore()> Nenhum = 0
     End Enum
 
     <Serializable()>
@@ -200,6 +204,7 @@ Public Class EnumeradoresVenda
         <XmlEnum("5")> CartaFianca = 5
         <XmlEnum("6")> TituloDeCaptalizacao = 6
         <XmlEnum("7")> ImovelEmGarantia = 7
+        <XmlIgnore()> Nenhuma = 0
     End Enum
 
     <Serializable()>
@@ -219,6 +224,7 @@ Public Class EnumeradoresVenda
         <XmlEnum("0")> ExternoPublico = 0
         <XmlEnum("1")> ExternoPrivado = 1
         <XmlEnum("2")> Interno = 2
+        <XmlIgnore()> Nenhum = 0
     End Enum
 
     Public Enum TipoDeCampanha
@@ -255,6 +261,7 @@ Public Class EnumeradoresVenda
         <XmlEnum("1")> EmAtraso = 1
         <XmlEnum("2")> DescontoTotal = 2
         <XmlEnum("3")> DescontoDinamico = 3
+        <XmlIgnore()> Nenhum = 0
     End Enum
 
 #Region "Enumeradores de recebimento"
@@ -300,6 +307,7 @@ Public Class EnumeradoresVenda
 
         <XmlEnum("0")> AluguelMensalMinimo = 0
         <XmlEnum("1")> AluguelApurado = 1
+        <XmlIgnore()> Normal = 0
 
     End Enum
  
@@ -349,6 +357,7 @@ Public Class EnumeradoresVenda
         <XmlEnum("1")> Price = 1
         <XmlEnum("2")> SAC = 2
         <XmlEnum("3")> Simples = 3
+        <XmlIgnore()> Nenhuma = 0
     End Enum
 
     <Serializable()>
@@ -356,6 +365,7 @@ Public Class EnumeradoresVenda
     Public Enum ReferenciaDeAmortizacao
         <XmlEnum("0")> TipoBegin = 0
         <XmlEnum("1")> TipoEnd = 1
+        <XmlIgnore()> Nenhum = 0
     End Enum
 
     ''' <summary>

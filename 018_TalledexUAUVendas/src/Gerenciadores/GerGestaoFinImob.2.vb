@@ -248,11 +248,11 @@ Partial Public Class GerGestaoFinImob
                 ' Both ends are widened to whole months. For example, dataInicio on 15 March and
                 ' dataFim on 10 May give the range 1 March to 31 May, with both ends included by
                 ' BETWEEN.
-                sql.AppendLine(String.Format("AND MesReferencia_gfpc BETWEEN {0} ", MetodosGerais.FormatarDataBD(MetodosGerais.RetornaInicioFimMes(TipoDataRetorno.EnmPrimeiroDiaDoMes, dataInicio.Value), False)))
+                sql.AppendLine(String.Format("AND MesReferencia_gfpc BETWEEN {0} ", MetodosGerais.FormatarDataBD(MetodosGerais.RetornaInicioFimMes(TipoDataRetorno.InicioMes, dataInicio.Value), False)))
                 ' dataFim is read with .Value whenever dataInicio has a value, so callers must
                 ' pass both dates or neither. When dataInicio is Nothing, no period filter is
                 ' applied at all.
-                sql.AppendLine(String.Format("   AND {0}", MetodosGerais.FormatarDataBD(MetodosGerais.RetornaInicioFimMes(TipoDataRetorno.EnmUltimoDiaDoMes, dataFim.Value), False)))
+                sql.AppendLine(String.Format("   AND {0}", MetodosGerais.FormatarDataBD(MetodosGerais.RetornaInicioFimMes(TipoDataRetorno.FinalMes, dataFim.Value), False)))
             End If
 
             Return rep.LoadSqlRecordset(sql.ToString, Nothing, UAUADODB.CommandTypeEnum.adCmdStoredProc)

@@ -503,7 +503,7 @@ Partial Public Class GerGestaoFinImob
 
                             'Grava comentários
                             fncAnexo.InserirComentario(GerAnexo.TipoComentario.Evento, tituloEvento, comentario, Now, usuarioLogado, vendaInfo.Empresa)
-                            fncAnexo.AtualizarVinculos(GerAnexo.TipoAnexo.Evento, tituloEvento, vendaInfo.Empresa)
+                            fncAnexo.AtualizarVinculos(GerAnexo.TipoAnexo.Comentario, tituloEvento, vendaInfo.Empresa)
                         Else
                             _tm.RollbackTransaction()
                         End If

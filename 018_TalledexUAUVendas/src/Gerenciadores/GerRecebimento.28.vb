@@ -243,7 +243,7 @@ Namespace Gerenciadores
                         ' The comment key is the upper-cased text "PROPOSTAVENDA " followed by the
                         ' number, for example "PROPOSTAVENDA 15".
                         gerAnexo.InserirComentario(GerAnexo.TipoComentario.Observacao_Sistema, UCase("PROPOSTAVENDA " & numeroProposta), msgComentario, Date.Now, usuarioLogado, 0, Nothing, GerAnexo.TipoSelecaoComentario.PorLicenca, Nothing)
-                        gerAnexo.AtualizarVinculos(GerAnexo.TipoAnexo.Comentarios, UCase("PROPOSTAVENDA " & numeroProposta), empresa, True)
+                        gerAnexo.AtualizarVinculos(GerAnexo.TipoAnexo.Comentario, UCase("PROPOSTAVENDA " & numeroProposta), empresa, True)
                     End Using
 
 

@@ -41,7 +41,7 @@ Partial Public Class GerRecebimento
                     .AppendLine(String.Format("   AND Obras.cod_obr = '{0}'", Replace(obra, "'", "''")))
                     .AppendLine(String.Format("   AND Vendas.Num_Ven = {0}", venda))
 
-                Case Comp.Enumeradores.TipoContrato.PropostaVenda
+                Case Comp.Enumeradores.TipoContrato.Proposta
                     .AppendLine("SELECT Empresas.Codigo_emp, Empresas.Desc_emp, Obras.Cod_obr, Obras.Descr_obr, Pessoas.cod_pes,")
                     ' The aliases give both branches the same column names, Num_Ven and
                     ' CobrarTaxaBol_Ven.

@@ -70,7 +70,7 @@ Namespace Gerenciadores
                 ' Assumes the receipt type values run contiguously from TotalParc to
                 ' TotalParcParteRes. A new type outside that range is rejected until these bounds
                 ' change.
-                If DTOAssistenteRecebimento.TipoRecebimento > EnumeradoresVenda.TipoRecebimento.TotalParcParteRes Or DTOAssistenteRecebimento.TipoRecebimento < EnumeradoresVenda.TipoRecebimento.TotalParc Then
+                If DTOAssistenteRecebimento.TipoRecebimento > EnumeradoresVenda.TipoRecebimento.TotalParcParteRes Or DTOAssistenteRecebimento.TipoRecebimento < EnumeradoresVenda.TipoRecebimento.TotalParcelas Then
                     resultExec.AddMensagem("O tipo de recebimento [" & DTOAssistenteRecebimento.TipoRecebimento & "] não existe!")
                 End If
 

@@ -146,7 +146,7 @@ Public Class Tradutora
 
             ' The table is picked by its enum position. Its name is then checked, which catches a
             ' DataSet whose tables are in the wrong order.
-            DtBoleto = dadosBoleto.Tables(Enumeradores.EnumeradoresTradutora.TabelasDataSetBoleto.Boleto)
+            DtBoleto = dadosBoleto.Tables(Enumeradores.EnumeradoresTradutora.TabelasDataSetBoleto.Cabecalho)
 
             If Not ValidaEstruturaDataTable(DtBoleto, "Boleto") Then
                 Throw New Exception(Mensagem)
@@ -212,7 +212,7 @@ Public Class Tradutora
                 ' If either is null, the filter matches installments against the property's
                 ' default value.
                 boleto.ParcelasBoleto = TraduzDataTableEmParcelasBoleto(boleto.Banco, boleto.SeuNumero,
-                                                                        agrupado, statusCarteira, dadosBoleto.Tables(Enumeradores.EnumeradoresTradutora.TabelasDataSetBoleto.RecebAuto))
+                                                                        agrupado, statusCarteira, dadosBoleto.Tables(Enumeradores.EnumeradoresTradutora.TabelasDataSetBoleto.Parcelas))
 
                 boleto.Agrupado = agrupado
                 boleto.StatusDaCarteira = statusCarteira

@@ -44,7 +44,7 @@ Namespace Utilitarios
         ''' unchanged and no partial Venda is returned.
         ''' </summary>
         Public Function TraduzDTOVendaEmVenda(ByVal dadosVenda As DTOAssistenteVenda) As ObjetosDeNegocio.Venda.Venda
-            Dim gerenciadorDeVendas As New GerVenda
+            Dim gerenciadorDeVendas As New Vendas.Gerenciadores.GerVenda
             Dim gerenciadorDeObras As New GerObras
 
             Try

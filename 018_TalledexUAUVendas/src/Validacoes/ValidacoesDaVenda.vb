@@ -61,9 +61,9 @@ Namespace Validacoes
         End Function
 
         Public Function StatusDaComissaoValido(ByVal statusComissao As Integer) As Boolean
-            Return statusComissao = Enumeradores.EnumeradoresVenda.StatusDaComissao.Baixada OrElse statusComissao = Enumeradores.EnumeradoresVenda. _
-                StatusDaComissao.Liberada OrElse statusComissao = Enumeradores.EnumeradoresVenda.StatusDaComissao.Programada OrElse statusComissao = Enumeradores. _
-                EnumeradoresVenda.StatusDaComissao.Ignorar
+            Return statusComissao = Enumeradores.EnumeradoresVenda.StatusComissao.Pago OrElse statusComissao = Enumeradores.EnumeradoresVenda. _
+                StatusComissao.Liberado OrElse statusComissao = Enumeradores.EnumeradoresVenda.StatusComissao.NaoLiberado OrElse statusComissao = Enumeradores. _
+                EnumeradoresVenda.StatusComissao.Cancelado
         End Function
 
         Public Function GeraProcessoPagamentoValido(ByVal gerarProcessoDePagamento As Enumeradores.EnumeradoresVenda.SimNao, ByVal TipoDePagamento As Enumeradores. _
@@ -93,8 +93,8 @@ Namespace Validacoes
         End Function
 
         Public Function LancamentoDoControleDeComissaoValido(ByVal tipoLancamento As Integer) As Boolean
-            Return tipoLancamento = Enumeradores.EnumeradoresVenda.TipoDeLancamento.Lancamento OrElse tipoLancamento = Enumeradores.EnumeradoresVenda. _
-                TipoDeLancamento.Estorno
+            Return tipoLancamento = Enumeradores.EnumeradoresVenda.TipoLancamentoDoControleDeComissao.Comissao OrElse tipoLancamento = Enumeradores.EnumeradoresVenda. _
+                TipoLancamentoDoControleDeComissao.Bonificacao
         End Function
 
         Public Function ValorComissaoValido(ByVal valorControleComissao As Decimal, ByVal valorDaVenda As Decimal) As Boolean
@@ -135,11 +135,11 @@ Namespace Validacoes
         End Function
 
         Public Function StatusPagamentoInformado(ByVal status As Integer) As Boolean
-            Return status = Enumeradores.EnumeradoresVenda.StatusDaComissao.Baixada
+            Return status = Enumeradores.EnumeradoresVenda.StatusComissao.Pago
         End Function
 
         Public Function StatusCancelamentoInformado(ByVal status As Integer) As Boolean
-            Return status = Enumeradores.EnumeradoresVenda.StatusDaComissao.Ignorar
+            Return status = Enumeradores.EnumeradoresVenda.StatusComissao.Cancelado
         End Function
 
         Public Function PercentualDaVendaParaLiberacaoDaComissaoEstaValido(ByVal percentual As Decimal, ByVal tipoDePagamento As Enumeradores. _
@@ -1703,7 +1703,7 @@ Namespace Validacoes
                         venda.Obra = vendaVinculada.Obra
                         venda.Numero = vendaVinculada.Numero
 
-                        vendaEstaNaLista = VendaEstaNaLista(venda, listaDeVendas)
+                        vendaEstaNaLista = Me.VendaEstaNaLista(venda, listaDeVendas)
 
                     End If
                     If Not vendaExiste AndAlso Not vendaEstaNaLista Then
@@ -2046,7 +2046,7 @@ Namespace Validacoes
             Dim repCategoriasDeTipoDeMovimentacao As New CategoriasDeTipoDeMovimentacao
 
             Dim comCategoria As New GerCategorias
-            rec = comCategoria.ConsultarCategContFinanPorCod(natureza)
+            rec = comCategoria.ConsultarCategContFinanPorCod(natureza).DefaultView
 
             If rec.EOF Then
                 Return False
@@ -2061,7 +2061,7 @@ Namespace Validacoes
                 Dim repCategoriasDeTipoDeMovimentacao As New CategoriasDeMovFin
                 Dim comCategoria As New GerCategorias
 
-                rec = comCategoria.ConsultarCategMovFinanPorChave(codigo)
+                rec = comCategoria.ConsultarCategMovFinanPorChave(codigo).DefaultView
 
                 If rec.EOF Then
                     Return False

@@ -119,7 +119,7 @@ Namespace Classes
 
                         ' The origin is passed as a literal.
                         ' MontarDadosRequisicoesCompraFaturamento fixes quantity and price
-                        ' decimals at 2 only when origem equals EnumOrigemReq.Frete_Servico. Any
+                        ' decimals at 2 only when origem equals EnumOrigemReq.AssistenteFatFrete. Any
                         ' other value takes CasasDecQtd and CasasDecPreco from the DTO.
                         DadosReqCompra = MontarDadosRequisicoesCompraFaturamento(dadosFaturamento.DadosFaturamentoFreteMaterial, 4, EnumTipoRequisicao.Servico)
                         DadosReqCompra.DataVencimento = RetornoTipoVenc.RetornaDataUtil(dadosFaturamento.DadosFaturamentoFreteMaterial.CondicaoPgtoServico.DataEntrega.AddDays(dadosFaturamento.DadosFaturamentoFreteMaterial.CondicaoPgtoServico.DiasEmissao), 1, dadosFaturamento.DadosFaturamentoFreteMaterial.Empresa, "", 0)
@@ -127,7 +127,7 @@ Namespace Classes
                         ' A freight requisition number of 0 means a new freight requisition is
                         ' inserted. Any other number is altered in place.
                         If dadosFaturamento.DadosFaturamentoFreteMaterial.NumReqServico = 0 Then
-                            vResultadoReqCompra = GerReqCompra.InserirRequisicaoCompraServFaturamento(DadosReqCompra, Comp.GerRequisicaoCompra.EnumOrigemReq.Frete_Servico)
+                            vResultadoReqCompra = GerReqCompra.InserirRequisicaoCompraServFaturamento(DadosReqCompra, Comp.GerRequisicaoCompra.EnumOrigemReq.AssistenteFatFrete)
 
                             ' updateMat means a main requisition already existed and was altered.
                             ' A freight requisition inserted now is therefore an addition to an
@@ -186,7 +186,7 @@ Namespace Classes
                     If dadosFaturamento.NumReqServico = 0 Then
                         ' The main service requisition is inserted with origin Fat_Direto, while
                         ' freight requisitions use Frete_Servico.
-                        vResultadoReqCompra = GerReqCompra.InserirRequisicaoCompraServFaturamento(DadosReqCompra, Comp.GerRequisicaoCompra.EnumOrigemReq.Fat_Direto)
+                        vResultadoReqCompra = GerReqCompra.InserirRequisicaoCompraServFaturamento(DadosReqCompra, Comp.GerRequisicaoCompra.EnumOrigemReq.AssistenteFatDireto)
 
                         If vResultadoReqCompra.Sucesso = False Then
                             TransactionMgr.RollbackTransaction()
@@ -216,7 +216,7 @@ Namespace Classes
                         DadosReqCompra.DataVencimento = RetornoTipoVenc.RetornaDataUtil(dadosFaturamento.DadosFaturamentoFreteServico.CondicaoPgtoServico.DataEntrega.AddDays(dadosFaturamento.DadosFaturamentoFreteServico.CondicaoPgtoServico.DiasEmissao), 1, dadosFaturamento.DadosFaturamentoFreteServico.Empresa, "", 0)
 
                         If dadosFaturamento.DadosFaturamentoFreteServico.NumReqServico = 0 Then
-                            vResultadoReqCompra = GerReqCompra.InserirRequisicaoCompraServFaturamento(DadosReqCompra, Comp.GerRequisicaoCompra.EnumOrigemReq.Frete_Servico)
+                            vResultadoReqCompra = GerReqCompra.InserirRequisicaoCompraServFaturamento(DadosReqCompra, Comp.GerRequisicaoCompra.EnumOrigemReq.AssistenteFatFrete)
 
                             ' updateMat can have been set by either the material or the service
                             ' block, so this comment is written when either main requisition
@@ -529,7 +529,7 @@ Namespace Classes
                 End If
 
                 Select Case origem
-                    Case Comp.GerRequisicaoCompra.EnumOrigemReq.Frete_Servico
+                    Case Comp.GerRequisicaoCompra.EnumOrigemReq.AssistenteFatFrete
 
                         ' Freight uses 2 decimal places for quantity and price regardless of the
                         ' DTO.

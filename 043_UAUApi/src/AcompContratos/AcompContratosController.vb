@@ -467,7 +467,7 @@ Public Class AcompContratosController
         Try
             Dim objGerPerm As New GerPermissoes
             Dim validadeAcomp As New Talledex.UAU.Comp.AcompContrato.ValidadeAcompanhamento
-            Dim validaPerm As New Seguranca.ValidadePermissao
+            Dim validaPerm As New Comp.Seguranca.ValidadePermissao
             Dim objGerContrato As New GerContratos
             'verificar aqui todas as devidas permissões de salvar um acompanhamento
             '(no caso de alteração, não posso validar se ele não está aprovado, pois mesmo que
@@ -689,7 +689,7 @@ Public Class AcompContratosController
         Try
             Dim objGerPerm As New GerPermissoes
             Dim validadeAcomp As New Talledex.UAU.Comp.AcompContrato.ValidadeAcompanhamento
-            Dim validaPerm As New Seguranca.ValidadePermissao
+            Dim validaPerm As New Comp.Seguranca.ValidadePermissao
             Dim objGerContrato As New GerContratos
             Dim acompanhamentos As New Acompanhamentos
             Dim oAcomp As Talledex.UAU.Comp.AcompContrato.Acompanhamento = Utilitarios.ConvertModelOrInfo(Of Talledex.UAU.Comp.AcompContrato.Acompanhamento)(request.acomp_exec_contrato)

@@ -233,7 +233,7 @@ Namespace AcompanharEntrega
 
       Dim userName As String = UCase(user)
       Dim gerResultadoExecucao As New ResultadoExecucao
-      Dim gerValidadePermissao As New Seguranca.ValidadePermissao
+      Dim gerValidadePermissao As New Comp.Seguranca.ValidadePermissao
       Dim msgValid As String = String.Empty
       Dim gerFinanceiro As New GerFinanceiro
       Dim gerInsumosGeral As New GerInsumosGeral

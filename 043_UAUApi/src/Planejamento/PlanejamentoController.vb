@@ -470,7 +470,7 @@ Namespace Planejamento
             Dim resultado = New Talledex.UAU.Comp.ResultadoExecucao
             Dim resultadoAcesso = New Talledex.UAU.Comp.ResultadoExecucao
             Dim chavePl As String
-            Dim permissao = New Seguranca.ValidadePermissao
+            Dim permissao = New Talledex.UAU.Comp.Seguranca.ValidadePermissao
             Dim periodo As String
             Dim classeGerPlanejamento = New GerPlanejamento
             Dim planejamentoTotal As PlanTotal
@@ -857,7 +857,7 @@ Namespace Planejamento
         <SwaggerResponse(HttpStatusCode.BadRequest, "Não foi possível realizar sua requisição.", GetType(ResponseHandler))>
         <SwaggerResponse(HttpStatusCode.InternalServerError, "Ocorreu um erro ao processar sua requisição.", GetType(ResponseHandler))>
         Function ConsultarSaldoSIPlanejada(request As ConsultarSaldoSIPlanejadaRequest) As IHttpActionResult
-            Dim validacao As New Seguranca.ValidadePermissao
+            Dim validacao As New Talledex.UAU.Comp.Seguranca.ValidadePermissao
             Dim classeGerPermissoes As New GerPermissoes
             Dim usuario = UCase(UsuarioAutenticado())
             Dim classe As New GerPlanejamento
@@ -932,7 +932,7 @@ Namespace Planejamento
             Dim resultado As New Talledex.UAU.Comp.ResultadoExecucao
             Dim classeAlterarPlanejamento As EfetivarAprovacaoPlanejamento
             Dim listPlanejamento As List(Of Talledex.UAU.Comp.Planejamento)
-            Dim permissao = New Seguranca.ValidadePermissao
+            Dim permissao = New Talledex.UAU.Comp.Seguranca.ValidadePermissao
             Dim classePermissao = New GerPermissoes
             Dim usuario = UCase(UsuarioAutenticado())
             Dim classe As New GerPlanejamento
@@ -1336,7 +1336,7 @@ Namespace Planejamento
 
             Dim classeGerPlanejamento = New GerPlanejamento
             Dim classegerPermissao = New GerPermissoes
-            Dim permissao = New Seguranca.ValidadePermissao
+            Dim permissao = New Talledex.UAU.Comp.Seguranca.ValidadePermissao
             Dim classeGerOrcamento As New GerOrcamento
             Dim alterouDataInicialOrFinal As Boolean
 

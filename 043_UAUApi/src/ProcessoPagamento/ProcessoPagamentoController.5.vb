@@ -51,7 +51,7 @@ Namespace ProcessoPagamento
 
             Dim gerProcesso As New Talledex.UAU.Comp.ProcessoPagamento
             Dim objGerPermissoes As New GerPermissoes
-            Dim validade As New Seguranca.ValidadePermissao
+            Dim validade As New Talledex.UAU.Comp.Seguranca.ValidadePermissao
 
             Dim objGerFinanceiro As New GerFinanceiro
             Dim processaPagto As New Talledex.UAU.Comp.ProcessoPagamento

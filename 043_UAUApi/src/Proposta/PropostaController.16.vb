@@ -53,7 +53,7 @@ Partial Public Class PropostaController
                 Return ResponseHandler.BadRequest("É Obrigatório informar pelo menos uma das opções para consulta.", "")
             End If
 
-            Dim validadePermissao As Seguranca.ValidadePermissao
+            Dim validadePermissao As Talledex.UAU.Comp.Seguranca.ValidadePermissao
             validadePermissao = permissoes.UsuarioPossuiPermissao(UCase(AutenticadorHandler.UsuarioAutenticado()), "VEPEDIDORECEBIMENTO", EnumPermissaoUAU.Leitura)
 
             If Not validadePermissao.TemPermissao Then
@@ -192,7 +192,7 @@ Partial Public Class PropostaController
             Dim propostaVendaClient = New Talledex.UAU.Repositorio.PropostaVenda()
             Dim gerenciadorVendas = New Talledex.UAU.Comp.GerVenda()
             Dim permissoes As New GerPermissoes
-            Dim validadePermissao As New Seguranca.ValidadePermissao
+            Dim validadePermissao As New Talledex.UAU.Comp.Seguranca.ValidadePermissao
             Dim listaPropostas = New List(Of SolicitacaoPropostaVendaModel)
             Call New GerReserva().ExpirarReservas(params.UsuarioAprovacao)
             validadePermissao = permissoes.UsuarioPossuiPermissao(params.UsuarioAprovacao, "CRPROPOSTAVENDA", EnumPermissaoUAU.LeituraComEscrita)

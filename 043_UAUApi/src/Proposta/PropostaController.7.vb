@@ -151,7 +151,7 @@ Partial Public Class PropostaController
             Dim GerPropostaVenda As New GerPropostaVenda
             Dim gerPermissoes As New GerPermissoes
             Dim GerComissao As New GerComissao
-            Dim GerVenda As New GerVenda
+            Dim GerVenda As New Talledex.UAU.Vendas.Gerenciadores.GerVenda
             Dim objPropostaVenda As New PropostaVenda
             Dim objPropostaClientes As New PropostaClientes
             Dim objPropostaItens As PropostaItens
@@ -231,7 +231,7 @@ Partial Public Class PropostaController
                 objPropostaParcela = New PropostaParcela
                 ' Installments come back ordered by due date, so the list order in the response
                 ' follows due dates.
-                objPropostaParcela = GerPropostaVenda.ConsultarPropostaParcela(request.numProposta, GerPropostaVenda.EnumOrderPropostaParcela.DataVencimento, False)
+                objPropostaParcela = GerPropostaVenda.ConsultarPropostaParcela(request.numProposta, GerPropostaVenda.EnumOrderPropostaParcela.Data, False)
 
                 If Not objPropostaParcela.DefaultView.EOF Then
 

@@ -75,7 +75,7 @@ Public Class RequisicaoEstoqueController
             Dim gerLog As New Comp.GerLogUsoSistema
             Dim seguranca As New Comp.GerPermissoes
             Dim permissao As New Comp.Seguranca.ValidadePermissao
-            permissao = seguranca.UsuarioPossuiPermissao(request.Usuario, "ALWIZREQ", Comp.EnumPermissaoUAU.Aprovar)
+            permissao = seguranca.UsuarioPossuiPermissao(request.Usuario, "ALWIZREQ", Comp.EnumPermissaoUAU.Autorizacao_Aprovacao)
             If (permissao.TemPermissao = False) Then
                 Return Ok(registros)
             End If
@@ -201,7 +201,7 @@ Public Class RequisicaoEstoqueController
             Dim seguranca As New Comp.GerPermissoes
             Dim permissao As New Comp.Seguranca.ValidadePermissao
 
-            permissao = seguranca.UsuarioPossuiPermissao(request.Usuario, request.Requisicao.CodigoEmpresa, request.Requisicao.CodigoObra, "GEREQUISICAOESTOQUE", Comp.EnumPermissaoUAU.Aprovar)
+            permissao = seguranca.UsuarioPossuiPermissao(request.Usuario, request.Requisicao.CodigoEmpresa, request.Requisicao.CodigoObra, "GEREQUISICAOESTOQUE", Comp.EnumPermissaoUAU.Autorizacao_Aprovacao)
             If (permissao.TemPermissao = False) Then
                 result.AddMensagem(permissao.MensValidacao)
                 result.Sucesso = False
@@ -282,7 +282,7 @@ Public Class RequisicaoEstoqueController
             Dim seguranca As New Comp.GerPermissoes
             Dim permissao As New Comp.Seguranca.ValidadePermissao
 
-            permissao = seguranca.UsuarioPossuiPermissao(request.Usuario, request.Empresa, request.Obra, "ALWIZREQ", Comp.EnumPermissaoUAU.Aprovar)
+            permissao = seguranca.UsuarioPossuiPermissao(request.Usuario, request.Empresa, request.Obra, "ALWIZREQ", Comp.EnumPermissaoUAU.Autorizacao_Aprovacao)
             If (permissao.TemPermissao = False) Then
                 Dim semPermissao As New Comp.ResultadoExecucao()
                 semPermissao.AddMensagem(permissao.MensValidacao)
@@ -375,7 +375,7 @@ Public Class RequisicaoEstoqueController
             Dim seguranca As New Comp.GerPermissoes
             Dim resultado As New Comp.ResultadoExecucao
             validadePermissao = seguranca.UsuarioPossuiPermissao(request.Usuario, "GEREQUISICAOESTOQUE", Comp.EnumPermissaoUAU.Listar)
-            permissao_Exclusao = seguranca.UsuarioPossuiPermissao(request.Usuario, "GEREQUISICAOESTOQUE", Comp.EnumPermissaoUAU.Excluir)
+            permissao_Exclusao = seguranca.UsuarioPossuiPermissao(request.Usuario, "GEREQUISICAOESTOQUE", Comp.EnumPermissaoUAU.Exclusao)
 
             If (validadePermissao.TemPermissao And permissao_Exclusao.TemPermissao) Then
 

@@ -61,7 +61,7 @@ Namespace Venda
                 End If
 
                 'Verifica a permissão de acesso do usuário ao pedido de recebimento
-                validadePermissao = gerPermissoes.UsuarioPossuiPermissao(usuarioAutenticado, "VEPEDIDORECEBIMENTO", Comp.EnumPermissaoUAU.Consultar)
+                validadePermissao = gerPermissoes.UsuarioPossuiPermissao(usuarioAutenticado, "VEPEDIDORECEBIMENTO", Comp.EnumPermissaoUAU.Consulta)
                 ' Consultar is the permission level checked before the order is queried and
                 ' updated.
                 If Not validadePermissao.TemPermissao Then

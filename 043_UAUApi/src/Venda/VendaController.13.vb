@@ -53,7 +53,7 @@ Namespace Venda
                     Return ResponseHandler.BadRequest("É Obrigatório informar pelo menos uma das opções para consulta.")
                 End If
 
-                Dim _ValidadePermissao As Talledex.UAU.Comp.Seguranca.ValidadePermissao = _GerPermissoes.UsuarioPossuiPermissao(UCase(AutenticadorHandler.UsuarioAutenticado()), "VEPEDIDORECEBIMENTO", EnumPermissaoUAU.Consultar)
+                Dim _ValidadePermissao As Talledex.UAU.Comp.Seguranca.ValidadePermissao = _GerPermissoes.UsuarioPossuiPermissao(UCase(AutenticadorHandler.UsuarioAutenticado()), "VEPEDIDORECEBIMENTO", EnumPermissaoUAU.Consulta)
                 If Not _ValidadePermissao.TemPermissao Then
                     Return ResponseHandler.NaoAutorizado(_ValidadePermissao.MensValidacao)
                 End If
@@ -355,7 +355,7 @@ Namespace Venda
                     Return ResponseHandler.OkResultadoExecusao(_ResultadoExecucao)
                 End If
 
-                If Not _GerPermissoes.PossuiPermissao(AutenticadorHandler.UsuarioAutenticado().CustomToUpper, "FIBOLETO ", Comp.EnumPermissaoUAU.Excluir) Then
+                If Not _GerPermissoes.PossuiPermissao(AutenticadorHandler.UsuarioAutenticado().CustomToUpper, "FIBOLETO ", Comp.EnumPermissaoUAU.Exclusao) Then
                     _ResultadoExecucao.Mensagem = "O usuário, " & AutenticadorHandler.UsuarioAutenticado().CustomToUpper & ", não possui permissão de EXCLUSÂO no programa FIBOLETO!"
                     _ResultadoExecucao.Sucesso = False
                     Return ResponseHandler.OkResultadoExecusao(_ResultadoExecucao)

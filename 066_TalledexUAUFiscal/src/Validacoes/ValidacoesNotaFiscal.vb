@@ -1439,9 +1439,9 @@ Namespace Validacoes
                 dtoParams.Empresa = empresa
                 dtoParams.Obra = obraVenda
                 dtoParams.NumeroVenda = numVenda
-                ' EnTipoValidacao.Venda checks only the sale; SeVendaOuParcelaPendente uses
-                ' ParcelasMaisVenda to include installments.
-                dtoParams.TipoValidacao = EnTipoValidacao.Venda
+                ' EnTipoValidacao.Contrato checks only the sale; SeVendaOuParcelaPendente uses
+                ' Tudo to include installments.
+                dtoParams.TipoValidacao = EnTipoValidacao.Contrato
 
                 Return classeGerVenda.VendaHistPendente(dtoParams).Pendente
 
@@ -1468,7 +1468,7 @@ Namespace Validacoes
                 dtoParams.Empresa = empresa
                 dtoParams.Obra = obraVenda
                 dtoParams.NumeroVenda = numVenda
-                dtoParams.TipoValidacao = EnTipoValidacao.ParcelasMaisVenda
+                dtoParams.TipoValidacao = EnTipoValidacao.Tudo
 
                 vendaPendente = classeGerVenda.VendaHistPendente(dtoParams)
                 ' The checks stop at the first True, so the distrato queries run only when the
@@ -1549,7 +1549,7 @@ Namespace Validacoes
                 If repositorioCodigoImposto.RowCount > 0 Then
                     ' A code counts as CSRF only when a record exists with Num_Cimp above zero and
                     ' TipoImposto_imp equal to CSRF. No record gives False.
-                    If repositorioCodigoImposto.Num_Cimp > 0 AndAlso repositorioCodigoImposto.DefaultView.Fields("TipoImposto_imp").Value = GerCodigoServicos.tipoImposto.CSRF Then
+                    If repositorioCodigoImposto.Num_Cimp > 0 AndAlso repositorioCodigoImposto.DefaultView.Fields("TipoImposto_imp").Value = EnumeradorTipoImposto.ENUM_TIPOIMPOSTO.CSRF Then
                         retSeCodigoImpostoCSRF = True
                     End If
                 End If
@@ -1566,7 +1566,7 @@ Namespace Validacoes
             Dim retSeCodigoImpostoCSRF As Boolean = False
 
             Try
-                If tipoImposto = GerCodigoServicos.tipoImposto.CSRF Then
+                If tipoImposto = EnumeradorTipoImposto.ENUM_TIPOIMPOSTO.CSRF Then
                     retSeCodigoImpostoCSRF = True
                 End If
 

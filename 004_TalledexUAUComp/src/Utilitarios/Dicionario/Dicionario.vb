@@ -396,18 +396,19 @@ Public MustInherit Class Dicionario
 
 #End Region
 
-    Sub DefineMetodoConsulta(nomeTag As String, classeOrigem As String, Instancia As Object, metodo As String, Optional parametros() As Object = Nothing)
+    Sub DefineMetodoConsulta(nomeTag As String, classeOrigem As String, Instancia As Object, metodo As String, ParamArray parametros() As Object)
+        If parametros IsNot Nothing AndAlso parametros.Length = 0 Then parametros = Nothing
         tagManager.DefineMetodoConsulta(nomeTag, classeOrigem, Instancia, metodo, parametros)
     End Sub
 
     Sub DefineMetodoConsulta(nomeTag As String, classeOrigem As String, Instancia As Object, metodo As String,
-                             tagPai As String, OrigemPai As String, CampoBusca As String, IndexPosicao As Integer,
+                             tagPai As String, OrigemPai As String, CampoBusca As String, Optional IndexPosicao As Integer = 0,
                              Optional parametros() As Object = Nothing)
         tagManager.DefineMetodoConsulta(nomeTag, classeOrigem, Instancia, metodo, tagPai, OrigemPai, CampoBusca, IndexPosicao, parametros)
     End Sub
 
     Sub AdicionaDicionario(nomeTag As String, classeOrigem As String, nomePropriedade As String, nomeColunaUAU As String,
-                           tipoColuna As EnumDicionario.EnTipoColuna, Optional seVisivelQuandoVazio As Boolean = False,
+                           Optional tipoColuna As EnumDicionario.EnTipoColuna = EnumDicionario.EnTipoColuna.Texto, Optional seVisivelQuandoVazio As Boolean = False,
                            Optional classeChoice As Type = Nothing, Optional tagChoice As String = "", Optional casasDecimais As System.Int32 = 0)
 
         tagManager.AdicionaItemTag(nomeTag, classeOrigem, nomePropriedade, nomeColunaUAU, tipoColuna,
@@ -463,7 +464,7 @@ Public MustInherit Class Dicionario
                              nomePropriedade As String,
                              ByRef instancia As Object,
                              tipoObjeto As Type, metodo As String,
-                             parametros() As Object, indexValor As Integer)
+                             Optional parametros() As Object = Nothing, Optional indexValor As Integer = 0)
 
         tagManager.AdicionaFormatoItemTag(nomeTag, classeOrigem, nomePropriedade, instancia, tipoObjeto, metodo, parametros, indexValor)
 

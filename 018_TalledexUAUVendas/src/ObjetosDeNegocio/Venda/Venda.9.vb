@@ -46,7 +46,7 @@ Partial Public Class Venda
         Dim unidadeDetalheServico As New Repositorio.UnidadeDetalhe
         Dim unidadeDetalheBanco As New Repositorio.UnidadeDetalhe
         Dim unidadeDetalheInfo As New Repositorio.UnidadeDetalheInfo
-        Dim gerVendasGerenciador As New GerVenda
+        Dim gerVendasGerenciador As New Vendas.Gerenciadores.GerVenda
         Dim gerComissao As New GerComissao
         Try
             ' The list is rebuilt on every call, so messages from an earlier validation never

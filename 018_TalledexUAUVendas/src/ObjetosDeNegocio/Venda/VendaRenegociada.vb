@@ -468,7 +468,7 @@ Public Class VendaRenegociada
     End Function
 
     Public Function QuantidadeClientesTitulares() As Integer
-        Return Clientes.Where(Function(Cliente) Cliente.TipoDeCliente = Enumeradores.EnumeradoresVenda.TipoDeClienteDaVenda.Titular).Select(Function(Cliente) Cliente).Count
+        Return Clientes.Where(Function(Cliente) Cliente.TipoDeCliente = Enumeradores.EnumeradoresVenda.TipoDeCliente.Titular).Select(Function(Cliente) Cliente).Count
     End Function
 
     Public Function QuantidadeClientesPrincipal() As Integer
@@ -476,7 +476,7 @@ Public Class VendaRenegociada
     End Function
 
     Public Function ClientesTitulares() As List(Of ClienteDaVenda)
-        Return Clientes.Where(Function(Cliente) Cliente.TipoDeCliente = Enumeradores.EnumeradoresVenda.TipoDeClienteDaVenda.Titular).Select(Function(Cliente) Cliente).ToList
+        Return Clientes.Where(Function(Cliente) Cliente.TipoDeCliente = Enumeradores.EnumeradoresVenda.TipoDeCliente.Titular).Select(Function(Cliente) Cliente).ToList
     End Function
 
     ''' <summary>
@@ -1570,7 +1570,7 @@ Public Class VendaRenegociada
 
                 ' Se o desconto foi utilizado no calculo.
                 If Not IsNothing(Me.Desconto) AndAlso Me.Desconto > 0 Then
-                    validador = gerPermissoes.UsuarioPossuiPermissao(Me.Usuario, "FIDESCONTO", Comp.EnumPermissaoUAU.Consultar)
+                    validador = gerPermissoes.UsuarioPossuiPermissao(Me.Usuario, "FIDESCONTO", Comp.EnumPermissaoUAU.Consulta)
                     If Not validador.TemPermissao Then
                         _inconsistencias.Add(String.Format("{0}- {1} ", "", validador.MensValidacao))
                     End If
@@ -1578,7 +1578,7 @@ Public Class VendaRenegociada
 
                 'Se o acréscimo foi utilizado no cálculo
                 If Not IsNothing(Me.Acrescimo) AndAlso Me.Acrescimo > 0 Then
-                    validador = gerPermissoes.UsuarioPossuiPermissao(Me.Usuario, "FIACRESCIMO", Comp.EnumPermissaoUAU.Consultar)
+                    validador = gerPermissoes.UsuarioPossuiPermissao(Me.Usuario, "FIACRESCIMO", Comp.EnumPermissaoUAU.Consulta)
 
                     If Not validador.TemPermissao Then
                         _inconsistencias.Add(String.Format("{0}- {1} ", "", validador.MensValidacao))
@@ -1603,7 +1603,7 @@ Public Class VendaRenegociada
                     .Empresa = Me.Empresa
                     .Obra = Me.Obra
                     .NumeroVenda = Me.Numero
-                    .TipoValidacao = Comp.EnTipoValidacao.VendaRenegociacao
+                    .TipoValidacao = Comp.EnTipoValidacao.RenegotiateContract
                 End With
 
                 If gerenciadorVenda.VendaHistPendente(ParmsVendaHist).Pendente Then
@@ -1666,7 +1666,7 @@ Public Class VendaRenegociada
                     Using gerenciadorAlcada As New Comp.GerAlcada
                         Dim resultadoExecucao As Comp.ResultadoExecucao = gerenciadorAlcada.ValidaAlcadaUsuario(Me.Empresa, Me.Obra, "", "",
                                                                      Convert.ToDouble(CalcularPercentualDesconto(parcelasOriginais, Me.Desconto)),
-                                                                     Me.Usuario, Comp.GerAlcada.EnumTipoAlcada.PercentualDesconto_ParcelaVenda, 0.0)
+                                                                     Me.Usuario, Comp.GerAlcada.EnumTipoAlcada.PorcentagemDescontoParcelasVenda, 0.0)
                         If Not resultadoExecucao.Sucesso Then
                             _inconsistencias.Add(String.Format("{0}- {1}.", "", resultadoExecucao.Mensagem))
                             Return False

@@ -72,7 +72,7 @@ Namespace Utilitarios.ComentarioAnexo
             sb.AppendLine("Foram recebidas, com valor de correção transposto ao valor gerado de resíduo, as seguintes parcelas:")
             ' A key never added throws KeyNotFoundException. A type other than ComentarioVendas
             ' yields Nothing, and For Each over Nothing throws.
-            For Each str In ObtenhaLista(chave)
+            For Each str As Object In ObtenhaLista(chave)
                 sb.Append(vbTab).Append("- ").AppendLine(str.ToString())
             Next
             Return sb.ToString()

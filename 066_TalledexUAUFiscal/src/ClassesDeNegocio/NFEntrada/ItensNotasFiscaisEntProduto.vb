@@ -205,8 +205,8 @@ Namespace ClassesDeNegocio.NFEntrada
         Public Function Validar(ByVal especieNF As String, ByVal UFLancamento As String, ByVal UFFornecedor As String, ByVal emissaoPropria As Boolean, ByVal optanteSimplesNacional As Boolean, ByVal regimeTributario As Byte) As ResultadoExecucao
             Dim resultado As New ResultadoExecucao
             Dim validacoesNF As New ValidacoesNotaFiscal
-            Dim cfopBs As New ClassesDeNegocio.GerCFOP
-            Dim ncmBs As New ClassesDeNegocio.GerNCM
+            Dim cfopBs As New GerCFOP
+            Dim ncmBs As New GerNCM
 
             Try
                 ' The result starts out successful. Each check below can only set it to False, and

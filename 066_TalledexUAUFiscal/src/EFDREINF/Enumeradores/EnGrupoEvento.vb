@@ -6,5 +6,6 @@ Namespace EFDREINF.Enumeradores
         Tabela = 1
         NaoPeriodicos = 2
         Periodicos = 3
+        GrupoQuatro = 4
     End Enum
 End Namespace

@@ -59,7 +59,7 @@ Namespace EFDREINF.Gerenciadoras
                 ' A detail is selected when it has no event yet, when its latest event was
                 ' rejected, or when it is flagged for rectification and that event's TipoEnvio is
                 ' not 2.
-                objSql.AppendLine(String.Format("   And (NumEvento_evapd Is NULL Or Situacao_evtr = {0} Or  (GerarRetificacaoReinf_ApCprbD = 1 And TipoEnvio_evtr <> 2)) ", Int(Talledex.UAU.Fiscal.EFDREINF.Enumeradores.SituacaoEvento.Rejeitado)))
+                objSql.AppendLine(String.Format("   And (NumEvento_evapd Is NULL Or Situacao_evtr = {0} Or  (GerarRetificacaoReinf_ApCprbD = 1 And TipoEnvio_evtr <> 2)) ", Int(Talledex.UAU.Fiscal.EFDREINF.Enumeradores.EnSituacaoEvento.Rejeitado)))
                 objSql.AppendLine("     And ValorCPRB_ApCprbD > 0")
                 objSql.AppendLine("     And Desonerada_ApCprbD = 1")
                 objSql.AppendLine("     And TipoApur_ApCprb = 1")
@@ -103,8 +103,8 @@ Namespace EFDREINF.Gerenciadoras
                                          replicarValor = IIf(dadosEvento.ReplicarInscricao, dadosEvento.CodigoEmpresa, 1)
 
                                          'Preenchendo os dados do grupo com os novos dados path não precisar do grupo
-                                         dadosEvento.TipoGrupoEvento = 3
-                                         dadosEvento.GrupoEvento = Talledex.UAU.Fiscal.EFDREINF.Enumeradores.GrupoEventoREINF.Periodicos
+                                         dadosEvento.GrupoEvento = 3
+                                         dadosEvento.GrupoEvento = Talledex.UAU.Fiscal.EFDREINF.Enumeradores.EnGrupoEvento.Periodicos
                                          dadosEvento.CodigoEvento = evtAtual.ToString()
 
                                          ' R-2010 and R-2020 are always refreshed. R-4010 and
@@ -351,7 +351,7 @@ Namespace EFDREINF.Gerenciadoras
                     ' Every other event stops here with Sucesso = False when the check fails.
                     If evtAtual = EnEventoREINF.R2098 OrElse evtAtual = EnEventoREINF.R2099 OrElse evtAtual = EnEventoREINF.R4099 OrElse resultadoGrupoEvento.Sucesso Then
 
-                        dados.GrupoEvento = Talledex.UAU.Fiscal.EFDREINF.Enumeradores.GrupoEventoREINF.Periodicos
+                        dados.GrupoEvento = Talledex.UAU.Fiscal.EFDREINF.Enumeradores.EnGrupoEvento.Periodicos
                         rs = cons.ConsultarEmpresaseFiliais(dados.CodigoEmpresa, dados.CodigoConfiguracaoSPED)
                         ' Besides building the list, this rewinds rs to its first row, which the
                         ' branch loops below depend on.

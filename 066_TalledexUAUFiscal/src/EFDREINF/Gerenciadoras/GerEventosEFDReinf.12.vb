@@ -35,7 +35,7 @@ Partial Public Class GerEventosEFDReinf
                                                     Optional CNPJAssocDesp As String = "") As Recordset
 
         Dim mComando As New StringBuilder
-        Dim mentidade As New NotasFiscais
+        Dim mentidade As New Repositorio.NotasFiscais
         Dim mrst As New RecordsetClass
         Dim gerNf As New GerNotaFiscal
 

@@ -23,7 +23,7 @@ Namespace EFDREINF.Gerenciadoras
             Dim msgerro As New StringBuilder
 
             Dim rs As Recordset = New RecordsetClass
-            Dim gerNotasFiscais As New NotasFiscais
+            Dim gerNotasFiscais As New Repositorio.NotasFiscais
             Dim gerNotaFiscal As New GerNotaFiscal
 
             Try
@@ -87,7 +87,7 @@ Namespace EFDREINF.Gerenciadoras
 
             Dim rs As Recordset = New RecordsetClass
             Dim rsNotasFiscais As Recordset = New RecordsetClass
-            Dim gerNotasFiscais As New NotasFiscais
+            Dim gerNotasFiscais As New Repositorio.NotasFiscais
             Dim gerNotaFiscal As New GerNotaFiscal
 
             Try
@@ -170,7 +170,7 @@ Namespace EFDREINF.Gerenciadoras
 
             Dim rs As Recordset = New RecordsetClass
             Dim rsNotasFiscais As Recordset = New RecordsetClass
-            Dim gerNotasFiscais As New NotasFiscais
+            Dim gerNotasFiscais As New Repositorio.NotasFiscais
             Dim gerNotaFiscal As New GerNotaFiscal
 
             Try
@@ -305,7 +305,7 @@ Namespace EFDREINF.Gerenciadoras
                     ' R2098 was registered after the latest R2099, meaning the period was reopened
                     ' after its last closing. Otherwise the existing R2099 is reused or the
                     ' request is refused.
-                    If rsUltimoEventoR2099.BOF OrElse (Not rsUltimoEventoR2098.BOF AndAlso rsUltimoEventoR2098.Fields("DataCadastro_evtr").Value > rsUltimoEventoR2099.Fields("DataCadastro_evtr").Value) Then
+                    If rsUltimoEventoR2099.DefaultView.BOF OrElse (Not rsUltimoEventoR2098.DefaultView.BOF AndAlso rsUltimoEventoR2098.Fields("DataCadastro_evtr").Value > rsUltimoEventoR2099.Fields("DataCadastro_evtr").Value) Then
 
                         eventoRetorno = New EventoREINFInfo
                         eventoRetorno = Me.gerMonitorEventos.MontarEventoReinf(dadosEvento)
@@ -367,7 +367,7 @@ Namespace EFDREINF.Gerenciadoras
 
                         ' A new closing is built when no R4099 is found by the first lookup, or
                         ' when the record from the second lookup was registered later than it.
-                        If rsUltimoEventoR4099.BOF OrElse (Not rsUltimoEventoR4099ContranReabertura.BOF AndAlso rsUltimoEventoR4099ContranReabertura.Fields("DataCadastro_evtr").Value > rsUltimoEventoR4099.Fields("DataCadastro_evtr").Value) Then
+                        If rsUltimoEventoR4099.DefaultView.BOF OrElse (Not rsUltimoEventoR4099ContranReabertura.DefaultView.BOF AndAlso rsUltimoEventoR4099ContranReabertura.Fields("DataCadastro_evtr").Value > rsUltimoEventoR4099.Fields("DataCadastro_evtr").Value) Then
 
                             eventoRetorno = New EventoREINFInfo
                             eventoRetorno = Me.gerMonitorEventos.MontarEventoReinf(dadosEvento)
@@ -397,7 +397,7 @@ Namespace EFDREINF.Gerenciadoras
 
                     ' Same rule as for closing: a new reopening when none is found or the second
                     ' lookup is newer. A pending or unsent one is only regenerated.
-                    If rsUltimoEventoR4099Inclusao.BOF OrElse (Not rsUltimoEventoR4099ReabeContigencia.BOF AndAlso rsUltimoEventoR4099ReabeContigencia.Fields("DataCadastro_evtr").Value > rsUltimoEventoR4099Inclusao.Fields("DataCadastro_evtr").Value) Then
+                    If rsUltimoEventoR4099Inclusao.DefaultView.BOF OrElse (Not rsUltimoEventoR4099ReabeContigencia.DefaultView.BOF AndAlso rsUltimoEventoR4099ReabeContigencia.Fields("DataCadastro_evtr").Value > rsUltimoEventoR4099Inclusao.Fields("DataCadastro_evtr").Value) Then
 
                         eventoRetorno = New EventoREINFInfo
                         eventoRetorno = Me.gerMonitorEventos.MontarEventoReinf(dadosEvento)

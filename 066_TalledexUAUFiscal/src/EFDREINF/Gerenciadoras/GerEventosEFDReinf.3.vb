@@ -180,7 +180,7 @@ Namespace EFDREINF.Gerenciadoras
                 sSql.AppendLine("INNER JOIN NotasFiscaisEntEndereco As Estabelecimento ")
                 sSql.AppendLine("  	ON Estabelecimento.NumNfe_nfee = NotasFiscaisEnt.Num_nfe  ")
                 sSql.AppendLine("  	AND Estabelecimento.Empresa_nfee = NotasFiscaisEnt.Empresa_nfe ")
-                sSql.AppendLine(String.Format(" 	AND Estabelecimento.Tipo_nfee = {0} /* Empresa de escrituração */ ", CInt(EnTipoProtheusEndNotaFiscal.PROTHEUS_EMPRESA_ESCRITURACAO)))
+                sSql.AppendLine(String.Format(" 	AND Estabelecimento.Tipo_nfee = {0} /* Empresa de escrituração */ ", CInt(GerNotaFiscalEntrada.TipoEnderecoEntrada.EmpresaEscrituracao)))
                 sSql.AppendLine("LEFT JOIN ObraFiscal  ")
                 sSql.AppendLine("  	ON ObraFiscal.Empresa_ofisc = Empresa_nfe  ")
                 sSql.AppendLine("  	AND ObraFiscal.Obra_ofisc = Obra_nfe  ")
@@ -190,7 +190,7 @@ Namespace EFDREINF.Gerenciadoras
                 sSql.AppendLine("INNER JOIN NotasFiscaisEntEndereco As Prestador ")
                 sSql.AppendLine("  	ON Prestador.NumNfe_nfee = NotasFiscaisEnt.Num_nfe  ")
                 sSql.AppendLine("  	AND Prestador.Empresa_nfee = NotasFiscaisEnt.Empresa_nfe ")
-                sSql.AppendLine(String.Format(" 	AND Prestador.Tipo_nfee = {0} /* Emitente */ ", CInt(EnTipoProtheusEndNotaFiscal.PROTHEUS_EMITENTE)))
+                sSql.AppendLine(String.Format(" 	AND Prestador.Tipo_nfee = {0} /* Emitente */ ", CInt(GerNotaFiscalEntrada.TipoEnderecoEntrada.Emitente)))
                 sSql.AppendLine("LEFT JOIN PesFiscal  ")
                 sSql.AppendLine("  	ON PesFiscal.CodPes_pfis = CodPes_nfe ")
                 'Apenas as não transmitidas - Não migrar as já transmitidas
@@ -222,13 +222,13 @@ Namespace EFDREINF.Gerenciadoras
                 If gerando Then
                     'Gerando - Se o evento for gerado e estiver rejeitado não estará na lista de notas já migradas (EventoReinf) 
                     sSql.AppendLine("    AND (EventoReinf.NumNF_evtrnf IS NULL ")
-                    sSql.AppendLine(String.Format("   OR (EventoReinf.NumNF_evtrnf IS NOT NULL AND Situacao_evtr = {0})) ", CInt(EnSitucaoEvento.Rejeitado)))
+                    sSql.AppendLine(String.Format("   OR (EventoReinf.NumNF_evtrnf IS NOT NULL AND Situacao_evtr = {0})) ", CInt(Talledex.UAU.Fiscal.EFDREINF.Enumeradores.EnSituacaoEvento.Rejeitado)))
                 Else
                     'Excluindo - A Exclusão sempre gera um evento rejeitado, para não continuar selecionando as notas devemos ignora-las
                     'Na tela, as notas rejeitadas pela exclusão, podem ser vistar no monitor como evento de exclusão rejeitado
                     sSql.AppendLine("    AND ((EventoReinf.NumNF_evtrnf IS NULL ")
-                    sSql.AppendLine(String.Format("   OR (EventoReinf.NumNF_evtrnf IS NOT NULL AND Situacao_evtr = {0})) ", CInt(EnSitucaoEvento.Rejeitado)))
-                    sSql.AppendLine(String.Format("	OR Situacao_evtr = ({0})) ", CInt(EnSitucaoEvento.EmProcessamento)))
+                    sSql.AppendLine(String.Format("   OR (EventoReinf.NumNF_evtrnf IS NOT NULL AND Situacao_evtr = {0})) ", CInt(Talledex.UAU.Fiscal.EFDREINF.Enumeradores.EnSituacaoEvento.Rejeitado)))
+                    sSql.AppendLine(String.Format("	OR Situacao_evtr = ({0})) ", CInt(Talledex.UAU.Fiscal.EFDREINF.Enumeradores.EnSituacaoEvento.Processamento)))
                 End If
 
                 xNotaFiscal.ExecuteSql(sSql.ToString())

@@ -265,11 +265,11 @@ Partial Public Class GerEventosEFDReinf : Implements IDisposable
             ' rectification. Otherwise rows whose latest event is a deletion are also included.
             If gerando Then
                 sSQL.AppendLine("		WHERE (EventoReinf.NumNF_evtrnf IS NULL ")
-                sSQL.AppendLine(String.Format("	        OR (EventoReinf.NumNF_evtrnf IS NOT NULL AND Situacao_evtr = {0})) ", Int(Enumeradores.EnumSituacaoEvento.Retificador)))
+                sSQL.AppendLine(String.Format("	        OR (EventoReinf.NumNF_evtrnf IS NOT NULL AND Situacao_evtr = {0})) ", Int(Talledex.UAU.Fiscal.EFDREINF.Enumeradores.EnSituacaoEvento.Rejeitado)))
             Else
                 sSQL.AppendLine("		WHERE ((EventoReinf.NumNF_evtrnf IS NULL ")
-                sSQL.AppendLine(String.Format("	        OR (EventoReinf.NumNF_evtrnf IS NOT NULL AND Situacao_evtr = {0})) ", Int(Enumeradores.EnumSituacaoEvento.Retificador)))
-                sSQL.AppendLine(String.Format("	        OR Situacao_evtr = ({0})) ", Int(Enumeradores.EnumSituacaoEvento.Exclusao)))
+                sSQL.AppendLine(String.Format("	        OR (EventoReinf.NumNF_evtrnf IS NOT NULL AND Situacao_evtr = {0})) ", Int(Talledex.UAU.Fiscal.EFDREINF.Enumeradores.EnSituacaoEvento.Rejeitado)))
+                sSQL.AppendLine(String.Format("	        OR Situacao_evtr = ({0})) ", Int(Talledex.UAU.Fiscal.EFDREINF.Enumeradores.EnSituacaoEvento.Excluido)))
             End If
 
             sSQL.AppendLine(") AS tabDados ")

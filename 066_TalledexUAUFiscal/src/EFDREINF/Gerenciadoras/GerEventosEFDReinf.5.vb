@@ -339,11 +339,11 @@ Namespace EFDREINF.Gerenciadoras
                 ' Any other situation is excluded in both modes.
                 If gerando Then
                     SQL.AppendLine("		WHERE (EventoReinf.NumNF_evtrnf IS NULL ")
-                    SQL.AppendLine(String.Format("	        OR (EventoReinf.NumNF_evtrnf IS NOT NULL AND Situacao_evtr = {0})) ", Int(Talledex.UAU.Fiscal.EFDREINF.Enumeracoes.SituacaoEvento.EventoComErro)))
+                    SQL.AppendLine(String.Format("	        OR (EventoReinf.NumNF_evtrnf IS NOT NULL AND Situacao_evtr = {0})) ", Int(Talledex.UAU.Fiscal.EFDREINF.Enumeradores.EnSituacaoEvento.Rejeitado)))
                 Else
                     SQL.AppendLine("		WHERE ((EventoReinf.NumNF_evtrnf IS NULL ")
-                    SQL.AppendLine(String.Format("	        OR (EventoReinf.NumNF_evtrnf IS NOT NULL AND Situacao_evtr = {0})) ", Int(Talledex.UAU.Fiscal.EFDREINF.Enumeracoes.SituacaoEvento.EventoComErro)))
-                    SQL.AppendLine(String.Format("	        OR Situacao_evtr = ({0})) ", Int(Talledex.UAU.Fiscal.EFDREINF.Enumeracoes.SituacaoEvento.EventoAEnviar)))
+                    SQL.AppendLine(String.Format("	        OR (EventoReinf.NumNF_evtrnf IS NOT NULL AND Situacao_evtr = {0})) ", Int(Talledex.UAU.Fiscal.EFDREINF.Enumeradores.EnSituacaoEvento.Rejeitado)))
+                    SQL.AppendLine(String.Format("	        OR Situacao_evtr = ({0})) ", Int(Talledex.UAU.Fiscal.EFDREINF.Enumeradores.EnSituacaoEvento.NaoEnviado)))
                 End If
                 SQL.AppendLine("    ) Tab  ")
 
@@ -489,7 +489,7 @@ Namespace EFDREINF.Gerenciadoras
                 SQL.AppendLine("INNER JOIN NotasFiscaisEntEndereco As Estabelecimento ")
                 SQL.AppendLine("  	ON Estabelecimento.NumNfe_nfee = NotasFiscaisEnt.Num_nfe  ")
                 SQL.AppendLine("  	AND Estabelecimento.Empresa_nfee = NotasFiscaisEnt.Empresa_nfe ")
-                SQL.AppendLine(String.Format("  	AND Estabelecimento.Tipo_nfee = {0} /* Empresa de escrituração */ ", Int(Talledex.UAU.Fiscal.EFDREINF.Enumeracoes.TipoEndereco.EmpresaEscrit)))
+                SQL.AppendLine(String.Format("  	AND Estabelecimento.Tipo_nfee = {0} /* Empresa de escrituração */ ", Int(GerNotaFiscalEntrada.TipoEnderecoEntrada.EmpresaEscrituracao)))
                 SQL.AppendLine("LEFT JOIN ObraFiscal  ")
                 SQL.AppendLine("  	ON ObraFiscal.Empresa_ofisc = NotasFiscaisEnt.Empresa_nfe  ")
                 SQL.AppendLine("  	AND ObraFiscal.Obra_ofisc = NotasFiscaisEnt.Obra_nfe  ")
@@ -499,7 +499,7 @@ Namespace EFDREINF.Gerenciadoras
                 SQL.AppendLine("INNER JOIN NotasFiscaisEntEndereco As Prestador ")
                 SQL.AppendLine("  	ON Prestador.NumNfe_nfee = NotasFiscaisEnt.Num_nfe  ")
                 SQL.AppendLine("  	AND Prestador.Empresa_nfee = NotasFiscaisEnt.Empresa_nfe ")
-                SQL.AppendLine(String.Format("  	AND Prestador.Tipo_nfee = {0} /* Emitente */ ", Int(Talledex.UAU.Fiscal.EFDREINF.Enumeracoes.TipoEndereco.Emitente)))
+                SQL.AppendLine(String.Format("  	AND Prestador.Tipo_nfee = {0} /* Emitente */ ", Int(GerNotaFiscalEntrada.TipoEnderecoEntrada.Emitente)))
                 SQL.AppendLine("LEFT JOIN PesFiscal  ")
                 SQL.AppendLine("  	ON PesFiscal.CodPes_pfis = NotasFiscaisEnt.CodPes_nfe ")
                 SQL.AppendLine("LEFT JOIN Pessoas ")
@@ -541,11 +541,11 @@ Namespace EFDREINF.Gerenciadoras
 
                 If gerando Then
                     SQL.AppendLine("   AND (EventoReinf.NumNF_evtrnf IS NULL ")
-                    SQL.AppendLine(String.Format("   OR (EventoReinf.NumNF_evtrnf IS NOT NULL AND Situacao_evtr = {0})) ", Int(Talledex.UAU.Fiscal.EFDREINF.Enumeracoes.SituacaoEvento.EventoComErro)))
+                    SQL.AppendLine(String.Format("   OR (EventoReinf.NumNF_evtrnf IS NOT NULL AND Situacao_evtr = {0})) ", Int(Talledex.UAU.Fiscal.EFDREINF.Enumeradores.EnSituacaoEvento.Rejeitado)))
                 Else
                     SQL.AppendLine("   AND ((EventoReinf.NumNF_evtrnf IS NULL ")
-                    SQL.AppendLine(String.Format("   OR (EventoReinf.NumNF_evtrnf IS NOT NULL AND Situacao_evtr = {0})) ", Int(Talledex.UAU.Fiscal.EFDREINF.Enumeracoes.SituacaoEvento.EventoComErro)))
-                    SQL.AppendLine(String.Format("   OR Situacao_evtr = ({0})) ", Int(Talledex.UAU.Fiscal.EFDREINF.Enumeracoes.SituacaoEvento.EventoAEnviar)))
+                    SQL.AppendLine(String.Format("   OR (EventoReinf.NumNF_evtrnf IS NOT NULL AND Situacao_evtr = {0})) ", Int(Talledex.UAU.Fiscal.EFDREINF.Enumeradores.EnSituacaoEvento.Rejeitado)))
+                    SQL.AppendLine(String.Format("   OR Situacao_evtr = ({0})) ", Int(Talledex.UAU.Fiscal.EFDREINF.Enumeradores.EnSituacaoEvento.NaoEnviado)))
                 End If
 
                 objNF.ExecuteSql(SQL.ToString())

@@ -166,13 +166,13 @@ Namespace EFDREINF.Gerenciadoras
                 ' are included.
                 If gerando Then
                     SQL.AppendLine("	WHERE (EventoReinf.NumNF_evtrnf IS NULL ")
-                    SQL.AppendLine(String.Format("	        OR (EventoReinf.NumNF_evtrnf IS NOT NULL AND Situacao_evtr = {0})) ", Int(EFDREINFEventos.Enumeradores.Situacao.Excluido)))
+                    SQL.AppendLine(String.Format("	        OR (EventoReinf.NumNF_evtrnf IS NOT NULL AND Situacao_evtr = {0})) ", Int(Talledex.UAU.Fiscal.EFDREINF.Enumeradores.EnSituacaoEvento.Excluido)))
                 Else
                     ' When consulting, invoices whose latest event is still in the Gerado status
                     ' are also included.
                     SQL.AppendLine("	WHERE ((EventoReinf.NumNF_evtrnf IS NULL ")
-                    SQL.AppendLine(String.Format("	        OR (EventoReinf.NumNF_evtrnf IS NOT NULL AND Situacao_evtr = {0})) ", Int(EFDREINFEventos.Enumeradores.Situacao.Excluido)))
-                    SQL.AppendLine(String.Format("	        OR Situacao_evtr = ({0})) ", Int(EFDREINFEventos.Enumeradores.Situacao.Gerado)))
+                    SQL.AppendLine(String.Format("	        OR (EventoReinf.NumNF_evtrnf IS NOT NULL AND Situacao_evtr = {0})) ", Int(Talledex.UAU.Fiscal.EFDREINF.Enumeradores.EnSituacaoEvento.Excluido)))
+                    SQL.AppendLine(String.Format("	        OR Situacao_evtr = ({0})) ", Int(Talledex.UAU.Fiscal.EFDREINF.Enumeradores.EnSituacaoEvento.NaoEnviado)))
                 End If
                 SQL.AppendLine(") AS tabDados ")
                 ' This join supplies the SCP identifier for group companies other than the

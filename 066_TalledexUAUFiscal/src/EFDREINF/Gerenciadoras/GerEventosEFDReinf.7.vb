@@ -195,11 +195,11 @@ Namespace EFDREINF.Gerenciadoras
                 ' listed.
                 If gerando Then
                     strSql.AppendLine("		WHERE (EventoReinf.NumNF_evtrnf IS NULL ")
-                    strSql.AppendLine(String.Format("	        OR (EventoReinf.NumNF_evtrnf IS NOT NULL AND Situacao_evtr = {0})) ", Int(EFDReinfEnum.Situacao.ERRO_ENVIO)))
+                    strSql.AppendLine(String.Format("	        OR (EventoReinf.NumNF_evtrnf IS NOT NULL AND Situacao_evtr = {0})) ", Int(Talledex.UAU.Fiscal.EFDREINF.Enumeradores.EnSituacaoEvento.Rejeitado)))
                 Else
                     strSql.AppendLine("		WHERE ((EventoReinf.NumNF_evtrnf IS NULL ")
-                    strSql.AppendLine(String.Format("	        OR (EventoReinf.NumNF_evtrnf IS NOT NULL AND Situacao_evtr = {0})) ", Int(EFDReinfEnum.Situacao.ERRO_ENVIO)))
-                    strSql.AppendLine(String.Format("	        OR Situacao_evtr = ({0})) ", Int(EFDReinfEnum.Situacao.ESTORNADO)))
+                    strSql.AppendLine(String.Format("	        OR (EventoReinf.NumNF_evtrnf IS NOT NULL AND Situacao_evtr = {0})) ", Int(Talledex.UAU.Fiscal.EFDREINF.Enumeradores.EnSituacaoEvento.Rejeitado)))
+                    strSql.AppendLine(String.Format("	        OR Situacao_evtr = ({0})) ", Int(Talledex.UAU.Fiscal.EFDREINF.Enumeradores.EnSituacaoEvento.Excluido)))
                 End If
 
                 ' SQL Server requires an alias on the derived table.
@@ -347,7 +347,7 @@ Namespace EFDREINF.Gerenciadoras
                 strSql.AppendLine("INNER JOIN NotasFiscaisEntEndereco As Estabelecimento ")
                 strSql.AppendLine("   ON Estabelecimento.NumNfe_nfee = NotasFiscaisEnt.Num_nfe  ")
                 strSql.AppendLine("   And Estabelecimento.Empresa_nfee = NotasFiscaisEnt.Empresa_nfe ")
-                strSql.AppendLine(String.Format("   And Estabelecimento.Tipo_nfee = {0} /* Empresa de escrituração */ ", Int(NotaAux.Endereco.EmpresaEscrituracao)))
+                strSql.AppendLine(String.Format("   And Estabelecimento.Tipo_nfee = {0} /* Empresa de escrituração */ ", Int(GerNotaFiscalEntrada.TipoEnderecoEntrada.EmpresaEscrituracao)))
                 strSql.AppendLine("LEFT JOIN ObraFiscal  ")
                 strSql.AppendLine("   ON ObraFiscal.Empresa_ofisc = NotasFiscaisEnt.Empresa_nfe  ")
                 strSql.AppendLine("   AND ObraFiscal.Obra_ofisc = NotasFiscaisEnt.Obra_nfe  ")
@@ -357,7 +357,7 @@ Namespace EFDREINF.Gerenciadoras
                 strSql.AppendLine("INNER JOIN NotasFiscaisEntEndereco As Prestador ")
                 strSql.AppendLine("   ON Prestador.NumNfe_nfee = NotasFiscaisEnt.Num_nfe  ")
                 strSql.AppendLine("   AND Prestador.Empresa_nfee = NotasFiscaisEnt.Empresa_nfe ")
-                strSql.AppendLine(String.Format("   AND Prestador.Tipo_nfee = {0} /* Emitente */ ", Int(NotaAux.Endereco.Emitente)))
+                strSql.AppendLine(String.Format("   AND Prestador.Tipo_nfee = {0} /* Emitente */ ", Int(GerNotaFiscalEntrada.TipoEnderecoEntrada.Emitente)))
                 strSql.AppendLine("LEFT JOIN PesFiscal  ")
                 strSql.AppendLine("   ON PesFiscal.CodPes_pfis = NotasFiscaisEnt.CodPes_nfe ")
                 ' Payee data comes from a LEFT JOIN, so a missing person leaves Tipo, Beneficiario
@@ -398,11 +398,11 @@ Namespace EFDREINF.Gerenciadoras
 
                 If gerando Then
                     strSql.AppendLine("   AND (EventoReinf.NumNF_evtrnf IS NULL ")
-                    strSql.AppendLine(String.Format("    OR (EventoReinf.NumNF_evtrnf IS NOT NULL AND Situacao_evtr = {0})) ", Int(EFDReinfEnum.Situacao.ERRO_ENVIO)))
+                    strSql.AppendLine(String.Format("    OR (EventoReinf.NumNF_evtrnf IS NOT NULL AND Situacao_evtr = {0})) ", Int(Talledex.UAU.Fiscal.EFDREINF.Enumeradores.EnSituacaoEvento.Rejeitado)))
                 Else
                     strSql.AppendLine("   AND ((EventoReinf.NumNF_evtrnf IS NULL ")
-                    strSql.AppendLine(String.Format("    OR (EventoReinf.NumNF_evtrnf IS NOT NULL AND Situacao_evtr = {0})) ", Int(EFDReinfEnum.Situacao.ERRO_ENVIO)))
-                    strSql.AppendLine(String.Format("    OR Situacao_evtr = ({0})) ", Int(EFDReinfEnum.Situacao.ESTORNADO)))
+                    strSql.AppendLine(String.Format("    OR (EventoReinf.NumNF_evtrnf IS NOT NULL AND Situacao_evtr = {0})) ", Int(Talledex.UAU.Fiscal.EFDREINF.Enumeradores.EnSituacaoEvento.Rejeitado)))
+                    strSql.AppendLine(String.Format("    OR Situacao_evtr = ({0})) ", Int(Talledex.UAU.Fiscal.EFDREINF.Enumeradores.EnSituacaoEvento.Excluido)))
                 End If
 
                 notasFiscaisEnt.ExecuteSql(strSql.ToString)

@@ -85,7 +85,7 @@ Namespace EFDREINF.Gerenciadoras
         ''' <remarks></remarks>
         Private Function CriarTabTempNotaFiscalSaida(ByVal dadosEvento As DadosBaseEvento, ByVal gerando As Boolean, ByVal empresasGrupo As String) As Boolean
             Dim sSQL As New StringBuilder
-            Dim ns As New NotasFiscais
+            Dim ns As New Repositorio.NotasFiscais
 
             Try
                 CriarTabTempNotaFiscalSaida = False
@@ -189,11 +189,11 @@ Namespace EFDREINF.Gerenciadoras
                 sSQL.AppendLine("INNER JOIN NotaFiscalEndereco AS Estabelecimento ")
                 sSQL.AppendLine("  	ON Estabelecimento.NumNf_NfEnd = NotasFiscais.Num_nf ")
                 sSQL.AppendLine("  	AND Estabelecimento.Empresa_NfEnd = NotasFiscais.Empresa_nf ")
-                sSQL.AppendLine("  	AND Estabelecimento.Tipo_NfEnd = " & Int(TipoNotaFiscalEndereco.EmpresaEscrituracao) & " /* Empresa de escrituração */ ")
+                sSQL.AppendLine("  	AND Estabelecimento.Tipo_NfEnd = " & Int(GerNotaFiscal.TipoEnderecoSaida.EmpresaEscrituracao) & " /* Empresa de escrituração */ ")
                 sSQL.AppendLine("INNER JOIN NotaFiscalEndereco AS Destinatario ")
                 sSQL.AppendLine("  	ON Destinatario.NumNf_NfEnd = NotasFiscais.Num_nf ")
                 sSQL.AppendLine("  	AND Destinatario.Empresa_NfEnd = NotasFiscais.Empresa_nf ")
-                sSQL.AppendLine("  	AND Destinatario.Tipo_NfEnd = " & Int(TipoNotaFiscalEndereco.Destinatario) & " /* Destinatário */ ")
+                sSQL.AppendLine("  	AND Destinatario.Tipo_NfEnd = " & Int(GerNotaFiscal.TipoEnderecoSaida.Destinatario) & " /* Destinatário */ ")
                 sSQL.AppendLine("INNER JOIN NotaFiscalTotalServico ")
                 sSQL.AppendLine(" 	ON NotaFiscalTotalServico.Empresa_nfts = NotasFiscais.Empresa_nf ")
                 sSQL.AppendLine(" 	AND NotaFiscalTotalServico.NumNf_nfts = NotasFiscais.Num_nf	 ")
@@ -241,11 +241,11 @@ Namespace EFDREINF.Gerenciadoras
                 ' still Gerado. Otherwise a note whose latest event is Deletado is included too.
                 If gerando Then
                     sSQL.AppendLine("    AND (EventoReinf.NumNF_evtrnf IS NULL ")
-                    sSQL.AppendLine("    OR (EventoReinf.NumNF_evtrnf IS NOT NULL AND Situacao_evtr = " & Int(Eventos.Base.SituacaoEvento.Gerado) & ")) ")
+                    sSQL.AppendLine("    OR (EventoReinf.NumNF_evtrnf IS NOT NULL AND Situacao_evtr = " & Int(Talledex.UAU.Fiscal.EFDREINF.Enumeradores.EnSituacaoEvento.NaoEnviado) & ")) ")
                 Else
                     sSQL.AppendLine("    AND ((EventoReinf.NumNF_evtrnf IS NULL ")
-                    sSQL.AppendLine("    OR (EventoReinf.NumNF_evtrnf IS NOT NULL AND Situacao_evtr = " & Int(Eventos.Base.SituacaoEvento.Gerado) & ")) ")
-                    sSQL.AppendLine("    OR Situacao_evtr = (" & Int(Eventos.Base.SituacaoEvento.Deletado) & ")) ")
+                    sSQL.AppendLine("    OR (EventoReinf.NumNF_evtrnf IS NOT NULL AND Situacao_evtr = " & Int(Talledex.UAU.Fiscal.EFDREINF.Enumeradores.EnSituacaoEvento.NaoEnviado) & ")) ")
+                    sSQL.AppendLine("    OR Situacao_evtr = (" & Int(Talledex.UAU.Fiscal.EFDREINF.Enumeradores.EnSituacaoEvento.Excluido) & ")) ")
                 End If
 
                 ns.ExecuteSql(sSQL.ToString)
@@ -389,7 +389,7 @@ Namespace EFDREINF.Gerenciadoras
                 sSQL.AppendLine("	ON Notas.nrInscSCP = EventoREINF.IdentificadorSCP_evtr ")
                 sSQL.AppendLine("WHERE Notas.nrInscSCP IS NOT NULL ")
                 sSQL.AppendLine("    AND (EventoREINF.IdentificadorSCP_evtr IS NULL ")
-                sSQL.AppendLine("    OR (EventoREINF.IdentificadorSCP_evtr IS NOT NULL AND Situacao_evtr = " & Int(Eventos.Base.SituacaoEvento.Gerado) & ")) ")
+                sSQL.AppendLine("    OR (EventoREINF.IdentificadorSCP_evtr IS NOT NULL AND Situacao_evtr = " & Int(Talledex.UAU.Fiscal.EFDREINF.Enumeradores.EnSituacaoEvento.NaoEnviado) & ")) ")
 
 
                 Return ne.LoadSqlRecordset(sSQL.ToString)

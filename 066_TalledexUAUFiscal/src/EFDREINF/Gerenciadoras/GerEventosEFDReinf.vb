@@ -44,7 +44,7 @@ Namespace EFDREINF.Gerenciadoras
 
             gerProcessamentoEventos = New GerProcessamentoEventos
             gerMonitorEventos = New GerMonitorEventosReinf
-            Me.NotificacaoEFDReinf = Utils.ReinfUtil.Get_NotifacaoesEFDREINF
+            Me.NotificacaoEFDReinf = Utils.ReinfUtil.NotifacaoesEFDREINF
         End Sub
 
 

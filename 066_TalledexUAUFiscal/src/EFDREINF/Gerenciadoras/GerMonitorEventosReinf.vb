@@ -567,6 +567,72 @@ Namespace EFDREINF.Gerenciadoras
 
 #Region "Auxiliares"
 
+#Region "Identificação e R1000"
+
+        ''' <summary>
+        ''' Id of an event: "ID", the company's registration type, its number (a CNPJ cut to its
+        ''' eight-digit root) padded to 14 digits, the moment as yyyyMMddHHmmss and a five-digit
+        ''' sequence; a sequence below 1 counts as 1.
+        ''' </summary>
+        Public Function MontaChaveAcesso(empresa As Integer, dataHora As Date, codEvento As String, sequencial As Integer) As String
+            Dim emp As Object = New Empresas()
+            emp.LoadByPrimaryKey(empresa)
+            Dim tipoInscricao As Integer = If(emp.RowCount > 0 AndAlso emp.TipoInsc_emp > 0, CInt(emp.TipoInsc_emp), CInt(EnTipoInscricao.CNPJ))
+            Dim inscricao As String = If(emp.RowCount > 0, New String(CStr(emp.CGC_emp).Where(AddressOf Char.IsDigit).ToArray()), "")
+            If tipoInscricao = EnTipoInscricao.CNPJ AndAlso inscricao.Length > 8 Then inscricao = inscricao.Substring(0, 8)
+            Return "ID" & tipoInscricao & inscricao.PadRight(14, "0"c) & dataHora.ToString("yyyyMMddHHmmss") & Math.Max(sequencial, 1).ToString("00000")
+        End Function
+
+        ''' <summary>
+        ''' The stored R1000 as an event: the one already read when it holds evtInfoContri,
+        ''' otherwise the stored XML read again.
+        ''' </summary>
+        Public Function DeserializarEventoR1000(reinf As Eventos.Classes.Contribuinte.Reinf, xmlEvento As Xml.XmlDocument) As Eventos.Classes.Contribuinte.Reinf
+            If reinf IsNot Nothing AndAlso reinf.evtInfoContri IsNot Nothing Then Return reinf
+            Dim serializador As New Xml.Serialization.XmlSerializer(GetType(Eventos.Classes.Contribuinte.Reinf), xmlEvento.DocumentElement.NamespaceURI)
+            Using leitor As New Xml.XmlNodeReader(xmlEvento.DocumentElement)
+                Return CType(serializador.Deserialize(leitor), Eventos.Classes.Contribuinte.Reinf)
+            End Using
+        End Function
+
+        ''' <summary>
+        ''' True when the registration data (infoCadastro) of the new event equals that of the stored
+        ''' one, so there is nothing to amend. A stored event without evtInfoContri never equals.
+        ''' </summary>
+        Public Function CompararXmlEventos(reinfGerado As Eventos.Classes.Contribuinte.Reinf, reinfArmazenado As Eventos.Classes.Contribuinte.Reinf, dadosEvento As DadosBaseEvento, armazenadoEspecificado As Boolean) As Boolean
+            If Not armazenadoEspecificado OrElse reinfGerado Is Nothing OrElse reinfArmazenado Is Nothing Then Return False
+            Return XmlInfoCadastro(reinfGerado) = XmlInfoCadastro(reinfArmazenado)
+        End Function
+
+        ''' <summary>
+        ''' Records an amendment R1000 for the stored event, holding its XML and its start of
+        ''' validity, as a new event not yet sent.
+        ''' </summary>
+        Public Sub GerarEventoAlteracaoR1000(reinf As Eventos.Classes.Contribuinte.Reinf, dadosEvento As DadosBaseEvento)
+            dadosEvento.AcaoEvento = EnAcaoEvento.Alteracao
+            Dim evento As EventoREINFInfo = MontarEventoReinf(dadosEvento)
+            evento.DataInicio_evtr = CDate(reinf.evtInfoContri.infoContri.Item.idePeriodo.iniValid)
+            Dim serializador As New Xml.Serialization.XmlSerializer(GetType(Eventos.Classes.Contribuinte.Reinf))
+            Using escritor As New IO.StringWriter()
+                serializador.Serialize(escritor, reinf)
+                evento.XMLEvento_evtr = escritor.ToString()
+            End Using
+            GravarEventoReinf(evento, evento.UsrCad_evtr)
+        End Sub
+
+        Private Shared Function XmlInfoCadastro(reinf As Eventos.Classes.Contribuinte.Reinf) As String
+            If reinf.evtInfoContri Is Nothing OrElse reinf.evtInfoContri.infoContri Is Nothing OrElse reinf.evtInfoContri.infoContri.Item Is Nothing Then Return String.Empty
+            Dim cadastro As Object = reinf.evtInfoContri.infoContri.Item.infoCadastro
+            If cadastro Is Nothing Then Return String.Empty
+            Dim serializador As New Xml.Serialization.XmlSerializer(cadastro.GetType(), New Xml.Serialization.XmlRootAttribute("infoCadastro"))
+            Using escritor As New IO.StringWriter()
+                serializador.Serialize(escritor, cadastro)
+                Return escritor.ToString()
+            End Using
+        End Function
+
+#End Region
+
         Private Sub ExcluirPorEvento(tabela As String, coluna As String, numero As Long)
             Dim parametros As New ListDictionary
             parametros.Add("@Numero", numero)

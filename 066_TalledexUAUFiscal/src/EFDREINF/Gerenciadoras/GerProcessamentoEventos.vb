@@ -133,7 +133,7 @@ Namespace EFDREINF.Gerenciadoras
 
                     lotes = SepararLotesEventos(evt)
 
-                    For Each eventos In lotes
+                    For Each eventos As IEnumerable(Of EventoREINFInfo) In lotes
                         ' The batch row is written to the database before any event is tagged with
                         ' its number or sent. If sending fails later, EnviaLoteEFDReinf deletes it
                         ' again.
@@ -253,7 +253,7 @@ Namespace EFDREINF.Gerenciadoras
                         If retornoXML.RetornoLoteEventos.retornoLoteEventosAssincrono.status.cdResposta = 1 Then
                             gerMonitorEventos.GravarSituacaoEventoReinf(ev.NumEvento_evtr, EnSituacaoEvento.Enviado, Nothing)
                         Else
-                            gerMonitorEventos.GravarSituacaoEventoReinf(ev.NumEvento_evtr, EnSituacaoEvento.comErro, Nothing)
+                            gerMonitorEventos.GravarSituacaoEventoReinf(ev.NumEvento_evtr, EnSituacaoEvento.Rejeitado, Nothing)
                         End If
                     Next
                 Else
@@ -537,7 +537,7 @@ Namespace EFDREINF.Gerenciadoras
 
                 ' A response code of 3 is stored as comErro. Any other code is stored unchanged as
                 ' the batch status.
-                gerLoteREINF.AtualizarRetornoLote(CodigoLote, retLote.dadosRecepcaoLote.protocoloEnvio, IIf(retLote.status.cdResposta = 3, EnSituacaoEvento.comErro, retLote.status.cdResposta))
+                gerLoteREINF.AtualizarRetornoLote(CodigoLote, retLote.dadosRecepcaoLote.protocoloEnvio, IIf(retLote.status.cdResposta = 3, EnSituacaoEvento.Rejeitado, retLote.status.cdResposta))
 
                 retLote.status.ocorrencias.ForEach(Sub(ocorrencia)
                                                        infoOcorLote = New OcorrenciaLoteEventoREINFInfo
@@ -599,7 +599,7 @@ Namespace EFDREINF.Gerenciadoras
                 NotificacaoEFDReinf.onExecutarAcao("Gerando evento para limpar base de produção restrita... ")
                 evento = New EventoREINFInfo
 
-                dados.GrupoEvento = EnGrupoEvento.GrupoDois
+                dados.GrupoEvento = EnGrupoEvento.NaoPeriodicos
                 dados.CodigoEvento = EnEventoREINF.R1000.ToString
                 dados.IndDesoneracaoFolhaCPRB = 0
                 evento = gerEvento.MontarEventoReinf(dados)
@@ -617,7 +617,7 @@ Namespace EFDREINF.Gerenciadoras
                 eventoR1000.DocumentoXML.SelectSingleNode("//ns:infoCadastro", nsMgr).ChildNodes(0).InnerText = "00"
 
 
-                loteEvento.GrupoEvento_loevtr = EnGrupoEvento.GrupoDois
+                loteEvento.GrupoEvento_loevtr = EnGrupoEvento.NaoPeriodicos
                 loteEvento.DataGeracao_loevtr = Date.Now
                 loteEvento.VerAplRec_loevtr = parametrosLote.VersaoUAU
                 loteEvento.DataEnvio_loevtr = DateTime.Now
@@ -707,7 +707,7 @@ Namespace EFDREINF.Gerenciadoras
                                                                      ChaveAcesso = "MS1078"
                                                                      GerMonitoreventos.GravarSituacaoEventoReinf(NumeroEvento, EnSituacaoEvento.Enviado, evento.evtTotal.infoRecEv.nrProtEntr)
                                                                  Else
-                                                                     GerMonitoreventos.GravarSituacaoEventoReinf(NumeroEvento, EnSituacaoEvento.comErro, evento.evtTotal.infoRecEv.nrProtEntr)
+                                                                     GerMonitoreventos.GravarSituacaoEventoReinf(NumeroEvento, EnSituacaoEvento.Rejeitado, evento.evtTotal.infoRecEv.nrProtEntr)
                                                                  End If
                                                              Else
                                                                  ' On success the event is marked Enviado. R2099
@@ -724,7 +724,7 @@ Namespace EFDREINF.Gerenciadoras
                                                                      Dim eventoParaExclusao As New EventoREINF
                                                                      eventoParaExclusao.LoadByPrimaryKey(NumeroEvento)
                                                                      numeroEvento2099 = eventoParaExclusao.GetInfoData().NumEventoAlterado_evtr
-                                                                     GerMonitoreventos.GravarSituacaoEventoReinf(numeroEvento2099, EnSituacaoEvento.Deletado, Nothing)
+                                                                     GerMonitoreventos.GravarSituacaoEventoReinf(numeroEvento2099, EnSituacaoEvento.Excluido, Nothing)
                                                                  End If
                                                                  ' For an accepted R2060 sent as a rectification,
                                                                  ' AlterarStatusApuracaoRetificacao is called on the
@@ -819,7 +819,7 @@ Namespace EFDREINF.Gerenciadoras
                                                        ChaveAcesso = "MS1078"
                                                        GerMonitoreventos.GravarSituacaoEventoReinf(NumeroEvento, EnSituacaoEvento.Enviado, evento.evtRet.infoRecEv.nrProtLote)
                                                    Else
-                                                       GerMonitoreventos.GravarSituacaoEventoReinf(NumeroEvento, EnSituacaoEvento.comErro, evento.evtRet.infoRecEv.nrProtLote)
+                                                       GerMonitoreventos.GravarSituacaoEventoReinf(NumeroEvento, EnSituacaoEvento.Rejeitado, evento.evtRet.infoRecEv.nrProtLote)
                                                    End If
                                                Else
                                                    GerMonitoreventos.GravarSituacaoEventoReinf(NumeroEvento, EnSituacaoEvento.Enviado, IIf(CodEvento = EnEventoREINF.R4099.ToString, evento.evtRet.infoRecEv.nrProtLote, evento.evtRet.infoRecEv.nrRecArqBase))
@@ -832,7 +832,7 @@ Namespace EFDREINF.Gerenciadoras
                                                        Dim eventoParaExclusao As New EventoREINF
                                                        eventoParaExclusao.LoadByPrimaryKey(NumeroEvento)
                                                        numeroEvento4099 = eventoParaExclusao.GetInfoData().NumEventoAlterado_evtr
-                                                       GerMonitoreventos.GravarSituacaoEventoReinf(numeroEvento4099, EnSituacaoEvento.Deletado, Nothing)
+                                                       GerMonitoreventos.GravarSituacaoEventoReinf(numeroEvento4099, EnSituacaoEvento.Excluido, Nothing)
                                                        GerMonitoreventos.RemoverEventoApuracao(numeroEvento4099)
                                                        GerMonitoreventos.ExcluirEventoREINFProcessoPagamento(numeroEvento4099)
                                                    End If
@@ -912,7 +912,7 @@ Namespace EFDREINF.Gerenciadoras
                                                               ChaveAcesso = "MS1078"
                                                               GerMonitoreventos.GravarSituacaoEventoReinf(NumeroEvento, EnSituacaoEvento.Enviado, evento.evtRetCons.infoRecEv.nrProtLote)
                                                           Else
-                                                              GerMonitoreventos.GravarSituacaoEventoReinf(NumeroEvento, EnSituacaoEvento.comErro, evento.evtRetCons.infoRecEv.nrProtLote)
+                                                              GerMonitoreventos.GravarSituacaoEventoReinf(NumeroEvento, EnSituacaoEvento.Rejeitado, evento.evtRetCons.infoRecEv.nrProtLote)
                                                           End If
                                                       Else
                                                           GerMonitoreventos.GravarSituacaoEventoReinf(NumeroEvento, EnSituacaoEvento.Enviado, evento.evtRetCons.infoRecEv.nrRecArqBase)
@@ -921,7 +921,7 @@ Namespace EFDREINF.Gerenciadoras
                                                               Dim eventoParaExclusao As New EventoREINF
                                                               eventoParaExclusao.LoadByPrimaryKey(NumeroEvento)
                                                               numeroEvento4099 = eventoParaExclusao.GetInfoData().NumEventoAlterado_evtr
-                                                              GerMonitoreventos.GravarSituacaoEventoReinf(numeroEvento4099, EnSituacaoEvento.Deletado, Nothing)
+                                                              GerMonitoreventos.GravarSituacaoEventoReinf(numeroEvento4099, EnSituacaoEvento.Excluido, Nothing)
                                                               GerMonitoreventos.RemoverEventoApuracao(numeroEvento4099)
                                                               GerMonitoreventos.ExcluirEventoREINFProcessoPagamento(numeroEvento4099)
                                                           End If
@@ -1021,7 +1021,7 @@ Namespace EFDREINF.Gerenciadoras
                     infoEvento.XMLEvento_evtr = Trim(xmlRetorno.InnerXml)
                     infoEvento.ReciboEntrega_evtr = retorno.RetornoTotalizadorContribuinte(0).evtTotalContrib.infoRecEv.nrProtEntr
                     infoEvento.NumLote_evtr = EventoR2099.Fields("NumLote_evtr").Value
-                    infoEvento.GrupoEvento_evtr = EnGrupoEvento.GrupoDois
+                    infoEvento.GrupoEvento_evtr = EnGrupoEvento.NaoPeriodicos
                     gerEvento.GravarEventoReinf(infoEvento, infoEvento.UsrCad_evtr)
                 End If
 
@@ -1095,7 +1095,7 @@ Namespace EFDREINF.Gerenciadoras
                     infoEvento.XMLEvento_evtr = Trim(xmlRetorno.InnerXml)
                     infoEvento.ReciboEntrega_evtr = retorno.RetornoEventoCons(retorno.RetornoEventoCons.Count - 1).evtRetCons.infoRecEv.nrRecArqBase
                     infoEvento.NumLote_evtr = EventoR4099.Fields("NumLote_evtr").Value
-                    infoEvento.GrupoEvento_evtr = EnGrupoEvento.GrupoDois
+                    infoEvento.GrupoEvento_evtr = EnGrupoEvento.NaoPeriodicos
                     gerEvento.GravarEventoReinf(infoEvento, infoEvento.UsrCad_evtr)
                 End If
 
@@ -1119,7 +1119,7 @@ Namespace EFDREINF.Gerenciadoras
                 infoEvento.NumLote_evtr = CLng(codigoLote)
                 infoEvento.CodEvento_evtr = dadosBase.CodigoEvento
                 infoEvento.Situacao_evtr = EnSituacaoEvento.Enviado
-                infoEvento.GrupoEvento_evtr = EnGrupoEvento.GrupoDois
+                infoEvento.GrupoEvento_evtr = EnGrupoEvento.NaoPeriodicos
                 infoEvento.TipoEnvio_evtr = EnTipoEnvio.Original
 
                 infoEvento.ReciboEntrega_evtr = dadosBase.NumeroProtocoloEntrega
@@ -1215,7 +1215,7 @@ Namespace EFDREINF.Gerenciadoras
 
                     ' Only groups four, three and one are consulted, passed as a comma-separated
                     ' list of their values.
-                    rsEventos = gerMonitorEventos.ConsultarLoteEventoProcessamento(dados.CodigoEmpresa, Int(EnGrupoEvento.GrupoQuatro) & "," & Int(EnGrupoEvento.GrupoTres) & "," & Int(EnGrupoEvento.GrupoUm), dados.DataInicioMes, dados.DataFimMes)
+                    rsEventos = gerMonitorEventos.ConsultarLoteEventoProcessamento(dados.CodigoEmpresa, Int(EnGrupoEvento.GrupoQuatro) & "," & Int(EnGrupoEvento.Periodicos) & "," & Int(EnGrupoEvento.Tabela), dados.DataInicioMes, dados.DataFimMes)
 
                     Dim xmlRetornoEnvio As Xml.XmlElement
                     While rsEventos.EOF = False

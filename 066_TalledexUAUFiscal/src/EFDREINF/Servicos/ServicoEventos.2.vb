@@ -33,13 +33,13 @@ Namespace EFDREINF.Servicos
             sql.AppendLine("OR CodEvento_evtr = 'R1000')")
 
             If buscarEventoEnviado Then
-                sql.AppendLine(String.Format("AND Situacao_evtr IN ({0},{1})", Integer.Parse(EnStatus.Transmitido), Integer.Parse(EnStatus.Autorizado)))
+                sql.AppendLine(String.Format("AND Situacao_evtr IN ({0},{1})", Integer.Parse(Talledex.UAU.Fiscal.EFDREINF.Enumeradores.EnSituacaoEvento.Enviado), Integer.Parse(Talledex.UAU.Fiscal.EFDREINF.Enumeradores.EnSituacaoEvento.Aprovado)))
                 ' The R5001, R9001 and R9000 codes are left out of the sent list only. The pending
                 ' branch does not exclude them.
                 sql.AppendLine(" AND CodEvento_evtr <> 'R5001' AND CodEvento_evtr <> 'R9001' AND CodEvento_evtr <> 'R9000' ")
             Else
                 ' The two status numbers are joined with a comma, which gives IN (a,b).
-                sql.AppendLine(String.Format("AND Situacao_evtr IN ({0})", Integer.Parse(EnStatus.NaoEnviado) & "," & Integer.Parse(EnStatus.Rejeitado)))
+                sql.AppendLine(String.Format("AND Situacao_evtr IN ({0})", Integer.Parse(Talledex.UAU.Fiscal.EFDREINF.Enumeradores.EnSituacaoEvento.NaoEnviado) & "," & Integer.Parse(Talledex.UAU.Fiscal.EFDREINF.Enumeradores.EnSituacaoEvento.Rejeitado)))
             End If
 
             ' Grouping collapses all events sharing company, code and registration month into one

@@ -279,7 +279,7 @@ Namespace EFDREINF.Servicos
                 ' AppendFormat adds no line break, so the leading spaces in the following
                 ' fragments are what separate the SQL tokens. Placeholder {1} receives the three
                 ' situations and {0} the month.
-                sql.AppendFormat("WHERE Situacao_evtr IN ({1}) AND RIGHT(CONVERT(VARCHAR(10), DataInicio_evtr, 103), 7) = '{0}'", Trim(dtReferencia.ToString("MM/yyyy")), (Integer.Parse(EnSituacao.Assinado) & "," & Integer.Parse(EnSituacao.PendenteEnvio) & "," & Integer.Parse(EnSituacao.EnviadoAguardandoProcessamento)))
+                sql.AppendFormat("WHERE Situacao_evtr IN ({1}) AND RIGHT(CONVERT(VARCHAR(10), DataInicio_evtr, 103), 7) = '{0}'", Trim(dtReferencia.ToString("MM/yyyy")), (Integer.Parse(Talledex.UAU.Fiscal.EFDREINF.Enumeradores.EnSituacaoEvento.NaoEnviado) & "," & Integer.Parse(Talledex.UAU.Fiscal.EFDREINF.Enumeradores.EnSituacaoEvento.Pendente) & "," & Integer.Parse(Talledex.UAU.Fiscal.EFDREINF.Enumeradores.EnSituacaoEvento.Processamento)))
                 ' This half lists the month's lots in those situations. It leaves out the R1000,
                 ' R5001, R9001 and R9005 codes and any lot holding an R9000 event from the same
                 ' month whose lot has StatusEnvio 2.
@@ -307,7 +307,7 @@ Namespace EFDREINF.Servicos
                 sql.AppendLine("FROM LoteEventoREINF ")
                 sql.AppendLine("INNER JOIN EventoREINF ")
                 sql.AppendLine("ON NumLote_evtr = LoteEventoREINF.NumLote_loevtr ")
-                sql.AppendFormat("WHERE Situacao_evtr IN ({0})", (Integer.Parse(EnSituacao.Assinado) & "," & Integer.Parse(EnSituacao.PendenteEnvio) & "," & Integer.Parse(EnSituacao.EnviadoAguardandoProcessamento)))
+                sql.AppendFormat("WHERE Situacao_evtr IN ({0})", (Integer.Parse(Talledex.UAU.Fiscal.EFDREINF.Enumeradores.EnSituacaoEvento.NaoEnviado) & "," & Integer.Parse(Talledex.UAU.Fiscal.EFDREINF.Enumeradores.EnSituacaoEvento.Pendente) & "," & Integer.Parse(Talledex.UAU.Fiscal.EFDREINF.Enumeradores.EnSituacaoEvento.Processamento)))
                 sql.AppendFormat("   And CodEvento_evtr = 'R1000') LoteEventoREINF")
                 sql.AppendFormat("   WHERE Ordem = 1")
                 ' This ORDER BY sorts the whole union, not only the R1000 half.

@@ -93,7 +93,7 @@ Namespace EFDREINF.Servicos
             Me.sql.AppendLine("            ON ValoresTotais.NumEvento = EventoREINF.NumEvento_evtr  ")
             ' Only events already in a batch and in one of these three situations are listed. The
             ' enum values are written into the IN list as a comma-separated list of numbers.
-            Me.sql.AppendLine(String.Format("WHERE EventoREINF.NumLote_evtr Is Not NULL And EventoREINF.Situacao_evtr In( {0})", Integer.Parse(EventoREINF.Situacao.AguardandoRetorno) & "," & Integer.Parse(EventoREINF.Situacao.Rejeitado) & "," & Integer.Parse(EventoREINF.Situacao.Enviado)))
+            Me.sql.AppendLine(String.Format("WHERE EventoREINF.NumLote_evtr Is Not NULL And EventoREINF.Situacao_evtr In( {0})", Integer.Parse(Talledex.UAU.Fiscal.EFDREINF.Enumeradores.EnSituacaoEvento.Transmitido_Sem_Retorno) & "," & Integer.Parse(Talledex.UAU.Fiscal.EFDREINF.Enumeradores.EnSituacaoEvento.Rejeitado) & "," & Integer.Parse(Talledex.UAU.Fiscal.EFDREINF.Enumeradores.EnSituacaoEvento.Enviado)))
             ' Style 103 renders the date as dd/mm/yyyy, so the last 7 characters are mm/yyyy and
             ' match dtCadastro.ToString("MM/yyyy"). R1000 events pass whatever their start month.
             Me.sql.AppendLine(String.Format("   AND (RIGHT(CONVERT(VARCHAR(10), EventoREINF.DataInicio_evtr, 103), 7) = '{0}' OR EventoREINF.CodEvento_evtr = 'R1000')", dtCadastro.ToString("MM/yyyy")))

@@ -58,7 +58,7 @@ Namespace EFDREINF.Servicos
                 End If
 
             Catch ex As Exception
-                vencimentoTratamento = Comp.MetodosGerais.RetornaInicioFimMes(Comp.Enumeradores.TipoDataRetorno.InicioMesSeguinte, dadosBase.DataReferencia.AddMonths(1))
+                vencimentoTratamento = Comp.MetodosGerais.RetornaInicioFimMes(Comp.Enumeradores.TipoDataRetorno.InicioMes, dadosBase.DataReferencia.AddMonths(1))
             End Try
 
             ' Moves the deadline to a business day before any comparison, so every document is

@@ -229,15 +229,15 @@ Namespace NFSe.Estrutura
                 For Each notafiscal In servico.EnviarLoteRPS.ListaRps
 
                     If notafiscal.NumeroNFSe = 0 Then
-                        Dim novaNotaFiscal As New Fiscal.NFSe.Talledex.NotaFiscal()
+                        Dim novaNotaFiscal As New Global.Talledex.UAU.Fiscal.NFSe.Talledex.NotaFiscal()
                         novaNotaFiscal = notafiscal
 
-                        Dim novoLoteRPS As New Fiscal.NFSe.Talledex.LoteRPS()
+                        Dim novoLoteRPS As New Global.Talledex.UAU.Fiscal.NFSe.Talledex.LoteRPS()
                         novoLoteRPS = servico.EnviarLoteRPS
                         novoLoteRPS.QuantidadeRPS = 1
-                        novoLoteRPS.ListaRps = New List(Of Fiscal.NFSe.Talledex.NotaFiscal)() From {novaNotaFiscal}
+                        novoLoteRPS.ListaRps = New List(Of Global.Talledex.UAU.Fiscal.NFSe.Talledex.NotaFiscal)() From {novaNotaFiscal}
 
-                        Dim novoServicoNFSeTalledex As New Fiscal.NFSe.Talledex.ServicosNFSeTalledex()
+                        Dim novoServicoNFSeTalledex As New Global.Talledex.UAU.Fiscal.NFSe.Talledex.ServicosNFSeTalledex()
                         novoServicoNFSeTalledex = servico
                         novoServicoNFSeTalledex.EnviarLoteRPS = novoLoteRPS
                         ArquivoXMLTalledexLote.Add(serializador.Serializar(novoServicoNFSeTalledex))

@@ -198,7 +198,7 @@ Public MustInherit Class DsfWeb
                     If Not PreparaCertificadoDigital() Then
                         Return False
                     End If
-                    ArquivoAssinado = XML.AssinarElementoComHashPadraoSHA1(ArquivoXMLDadosEnvio(0), CertificadoDigital, "RPS", "Assinatura", Global.Talledex.UAU.Comp.Utilitarios.Web.XML.XMLUtilitarios.PadroesAssinaturasNFse.Municipal)
+                    ArquivoAssinado = XML.AssinarElementoComHashPadraoSHA1(ArquivoXMLDadosEnvio(0), CertificadoDigital, "RPS", "Assinatura", Global.Talledex.UAU.Comp.Utilitarios.Web.XML.XMLUtilitarios.PadroesAssinaturasNFse.SHA1)
                     'retira da memória o arquivo e o mesmo é adicionado em ArquivoXMLDadosEnvio já assinado
                     ArquivoXMLDadosEnvio = New List(Of String)
                     ' The list is replaced so that index 0, which every service call sends, holds

@@ -143,9 +143,9 @@ Namespace NFSe.Municipios
                             ' The element signature is applied first, and the whole document is
                             ' signed afterwards. Services other than these two receive only the
                             ' document signature.
-                            XMLString = xmlFinal.AssinarElementoComHashPadraoSHA1(XMLString, CertificadoDigital, "RPS", "Assinatura", XMLUtilitarios.PadroesAssinaturasNFse.PrestacaoDeServicos)
+                            XMLString = xmlFinal.AssinarElementoComHashPadraoSHA1(XMLString, CertificadoDigital, "RPS", "Assinatura", XMLUtilitarios.PadroesAssinaturasNFse.SHA1Certificado)
                         Case ServicosNFSe.CancelarRPS
-                            XMLString = xmlFinal.AssinarElementoComHashPadraoSHA1(XMLString, CertificadoDigital, "Detalhe", "AssinaturaCancelamento", XMLUtilitarios.PadroesAssinaturasNFse.PrestacaoDeServicos)
+                            XMLString = xmlFinal.AssinarElementoComHashPadraoSHA1(XMLString, CertificadoDigital, "Detalhe", "AssinaturaCancelamento", XMLUtilitarios.PadroesAssinaturasNFse.SHA1Certificado)
                     End Select
 
                     ArquivoXMLDadosEnvio.Add(xmlFinal.AssinarDocumentoXML(XMLString, CertificadoDigital))

@@ -235,6 +235,23 @@ Public Class XMLSerializador
     End Function
 
     ''' <summary>
+    ''' The exception of the last desserialização that failed through Deserializar(XmlString,
+    ''' ClasseDeRetorno); Nothing after one that succeeded.
+    ''' </summary>
+    Public ReadOnly Property FalhaDeserializar As Exception
+
+    ''' <summary>
+    ''' Realiza a desserialização de textos em XML de um objeto; a exceção de uma falha fica em
+    ''' FalhaDeserializar.
+    ''' </summary>
+    Public Function Deserializar(ByVal XmlString As String, ByRef ClasseDeRetorno As Object) As Boolean
+        Dim erro As Exception = Nothing
+        Dim bRetorno As Boolean = Deserializar(XmlString, ClasseDeRetorno, erro)
+        _FalhaDeserializar = erro
+        Return bRetorno
+    End Function
+
+    ''' <summary>
     ''' Returns the XML as a string whose declaration states utf-8 rather than utf-16.
     ''' </summary>
     Public Function SerializarUTF8(ByVal ClasseSerializavel As Object) As String

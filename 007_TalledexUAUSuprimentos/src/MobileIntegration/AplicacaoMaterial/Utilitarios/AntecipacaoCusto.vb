@@ -526,7 +526,7 @@ Public Class AntecipacaoCusto
                                                 Return result
                                             End If
 
-                                            validaDados = ObrasUtilitarios.UAUObras.ConsultarInsumosPL(ObrasAplicacao.ENUM_TABINSUMOPL.INSUMOSPL, empresa,
+                                            validaDados = ObrasUtilitarios.UAUObras.ConsultarInsumosPL(ObrasAplicacao.ENUM_TABINSUMOPL.EnumCompIns, empresa,
                                                                                                        obra, FMesDestino.InsumoPl_itsi, mesDestino,
                                                                                                        FMesDestino.Item_itsi, FMesDestino.Comp_itsi,
                                                                                                        FMesDestino.Prod_itsi, FMesDestino.Contrato_itsi,
@@ -560,7 +560,7 @@ Public Class AntecipacaoCusto
                                                     ' planned 50 adds 0.5. The Qdade_pls > 0 filter on
                                                     ' FEstoque5 keeps this divisor non-zero.
                                                     newQtdeAAplicar = Dec(qtdeAplicarMes) / qtdePlanejadaMes
-                                                    validaDados = ObrasUtilitarios.UAUObras.ConsultarInsumosPL(ObrasAplicacao.ENUM_TABINSUMOPL.INSUMOSPL, empresa,
+                                                    validaDados = ObrasUtilitarios.UAUObras.ConsultarInsumosPL(ObrasAplicacao.ENUM_TABINSUMOPL.EnumCompIns, empresa,
                                                                                                                obra, FMesDestino.InsumoPl_itsi, "01/" & mesDestino,
                                                                                                                FMesDestino.Item_itsi, FMesDestino.Comp_itsi,
                                                                                                                FMesDestino.Prod_itsi, FMesDestino.Contrato_itsi,

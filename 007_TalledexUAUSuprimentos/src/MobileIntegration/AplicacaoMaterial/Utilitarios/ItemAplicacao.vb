@@ -114,7 +114,7 @@ Namespace MobileIntegration.AplicacaoMaterial.Utilitarios
                           " INNER JOIN Saida ON Empresa_itsi = Empresa_sai" &
                           " AND Obra_itsi = Obra_sai" &
                           " AND InsumoProc_itsi = Ins_sai" &
-                          " AND NumProc_itsi = NumProc_sai" & Relacionamentos.RetornarJOIN(ENUM_TABJOINS.INNER_Saida_ProcReq) & " AND MesPL_ireq = PLMes_itsi" & Relacionamentos.RetornarJOIN(ENUM_TABJOINS.INNER_ItemProcSI_Insumos)
+                          " AND NumProc_itsi = NumProc_sai" & Relacionamentos.RetornarJOIN(ENUM_TABJOINS.Saida_Com_ItensRequisicoes) & " AND MesPL_ireq = PLMes_itsi" & Relacionamentos.RetornarJOIN(ENUM_TABJOINS.ItemProcSI_Com_Insumos)
 
                 ' LEFT JOIN keeps rows that have no Itens_Proc line; their process columns come
                 ' back null. NOLOCK reads without waiting on open writes.
@@ -444,23 +444,23 @@ Namespace MobileIntegration.AplicacaoMaterial.Utilitarios
 
                 strSql = " DELETE FROM ProcVinc" & vbNewLine &
                          " FROM ProcVinc" & vbNewLine &
-                         Relacionamentos.RetornarJOIN(ENUM_TABJOINS.INNER_ProcVincItemProcSI) & vbNewLine &
-                         Relacionamentos.RetornarJOIN(ENUM_TABJOINS.INNER_ItemProcSI_Insumos) & vbNewLine &
+                         Relacionamentos.RetornarJOIN(ENUM_TABJOINS.ProcVinc_Com_ItemProcSI) & vbNewLine &
+                         Relacionamentos.RetornarJOIN(ENUM_TABJOINS.ItemProcSI_Com_Insumos) & vbNewLine &
                          strSqlAux
 
                 siSaida.ExecuteSql(strSql)
 
                 strSql = " DELETE FROM SiSaida" & vbNewLine &
                          " FROM Sisaida" & vbNewLine &
-                         Relacionamentos.RetornarJOIN(ENUM_TABJOINS.INNER_BuscarItenSI) & vbNewLine &
-                         Relacionamentos.RetornarJOIN(ENUM_TABJOINS.INNER_ItemProcSI_Insumos) & vbNewLine &
+                         Relacionamentos.RetornarJOIN(ENUM_TABJOINS.SiSaida_Com_ItemProcSi) & vbNewLine &
+                         Relacionamentos.RetornarJOIN(ENUM_TABJOINS.ItemProcSI_Com_Insumos) & vbNewLine &
                          strSqlAux
 
                 siSaida.ExecuteSql(strSql)
 
                 strSql = " DELETE FROM ItemProcSI" & vbNewLine &
                          " FROM ItemProcSI" &
-                         Relacionamentos.RetornarJOIN(ENUM_TABJOINS.INNER_ItemProcSI_Insumos) & vbNewLine &
+                         Relacionamentos.RetornarJOIN(ENUM_TABJOINS.ItemProcSI_Com_Insumos) & vbNewLine &
                          strSqlAux
 
                 siSaida.ExecuteSql(strSql)
@@ -528,7 +528,7 @@ Namespace MobileIntegration.AplicacaoMaterial.Utilitarios
                 ' All approval items of this process input in the month, across every approval
                 ' input, give the total the proportions are taken against.
                 strSql = "SELECT Unid_Ins, G1G2_ins, ItemProcSI.* " & _
-                         " FROM ItemProcSI" & Relacionamentos.RetornarJOIN(ENUM_TABJOINS.INNER_ItemProcSI_Insumos) & _
+                         " FROM ItemProcSI" & Relacionamentos.RetornarJOIN(ENUM_TABJOINS.ItemProcSI_Com_Insumos) & _
                          " WHERE Empresa_itsi = " & empresa & _
                          "    AND Obra_itsi = '" & TextoSql(obra) & "'" & _
                          "    AND InsumoProc_itsi = '" & TextoSql(insumoProcesso) & "'" & _

@@ -126,7 +126,7 @@ Namespace MobileIntegration.AplicacaoMaterial.Utilitarios
                 strAux = "SELECT QtdeProc_Item," & IIf(blnApontSI, "(CASE WHEN G1G2_ins = 2 THEN (SubTotal_Item / QtdeProc_Item) else ValUnitProc_Item end) ", "ValUnitProc_Item ") &
                       "  as ValUnitProc_Item, G1G2_ins, SubTotal_Item, Total_Item, ValDiferenca_Item ,SUM(ItemProcSI.Preco_itsi) AS PrecoSi" &
                       " FROM ItemProcSI " &
-                            Relacionamentos.RetornarJOIN(ENUM_TABJOINS.ItemProcSI, EnumJoinType.INNER, "", "", "") & vbCrLf &
+                            Relacionamentos.RetornarJOIN(ENUM_TABJOINS.ItemProcSI_Com_Insumos, EnumJoinType.INNER, "", "", "") & vbCrLf &
                       " INNER JOIN Itens_Proc ON Empresa_item = Empresa_itsi " &
                         "AND ObraProc_item = Obra_itsi " &
                         "AND NumProc_item = NumProc_itsi " &
@@ -395,7 +395,7 @@ Namespace MobileIntegration.AplicacaoMaterial.Utilitarios
       ) AS QtdeValorSaida, Itens_Proc.Empresa_item, Itens_Proc.ObraProc_Item, Itens_Proc.NumProc_Item 
 "
                     strAux = strAux & "   FROM ItemProcSi " & vbCrLf &
-                                         Relacionamentos.RetornarJOIN(ENUM_TABJOINS.ItemProcSI, EnumJoinType.INNER, "", "", "") & vbCrLf &
+                                         Relacionamentos.RetornarJOIN(ENUM_TABJOINS.ItemProcSI_Com_Insumos, EnumJoinType.INNER, "", "", "") & vbCrLf &
                                          "   INNER JOIN Itens_Proc " & vbCrLf &
                                          "   ON Empresa_item = Empresa_itsi " & vbCrLf &
                                          "   AND ObraProc_item = Obra_itsi " & vbCrLf &

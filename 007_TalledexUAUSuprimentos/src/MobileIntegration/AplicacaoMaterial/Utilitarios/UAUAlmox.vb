@@ -666,7 +666,7 @@ Namespace MobileIntegration.AplicacaoMaterial.Utilitarios
             Dim objConfig As New GerConfiguracoesUAU
             Dim objTipoProc As New TipoProcessamentoContabil
 
-            If Dbl(objConfig.ConsultarConfigGerais(lngEmpresa, "WProcTempoReal", 0)) = 0 Then Exit Sub
+            If Dbl(objConfig.ConsultarConfigGerais(CStr(lngEmpresa), "WProcTempoReal", 0)) = 0 Then Exit Sub
 
             If Dbl(objConfig.ConsultaConfigEmpresa(lngEmpresa, "WProcTempoReal_AplicacaoMaterial", 0)) = 1 Then
 

@@ -328,7 +328,7 @@ Namespace MobileIntegration.AplicacaoMaterial.Utilitarios
 
                 If Not rsInsumos.EOF Then
                     'Consulta se o insumo existe em um mês de planejamento
-                    strSql = ObrasUtilitarios.ConsultarInsumosPL(ENUM_TABINSUMOPL.InsumoPl, intEmpresa, strObra, rsInsumos!Cod_ins.Value, "", "", "", 0, 0, "*", "", "", "", False, False, False, False, EnumJoinType.INNER, "", False, False, False, False, "", "")
+                    strSql = ObrasUtilitarios.ConsultarInsumosPL(ENUM_TABINSUMOPL.EnumInsumoMes, intEmpresa, strObra, rsInsumos!Cod_ins.Value, "", "", "", 0, 0, "*", "", "", "", False, False, False, False, EnumJoinType.INNER, "", False, False, False, False, "", "")
                     rsExiste = Si.LoadSqlRecordset(strSql, Nothing, CommandTypeEnum.adCmdStoredProc)
 
                     If Not rsExiste.EOF Then
@@ -1117,7 +1117,7 @@ Namespace MobileIntegration.AplicacaoMaterial.Utilitarios
 
             strSql = " DELETE FROM AdContSIMed" & vbCrLf &
                      "    FROM AdContSIMed INNER JOIN AdContSi ON Num_AdSi = NumAdContSi_AdSiMed " & vbCrLf &
-                     Relacionamentos.RetornarJOIN(ENUM_TABJOINS.RelAdSiToSiPend, EnumJoinType.INNER, "", "", "") & vbCrLf &
+                     Relacionamentos.RetornarJOIN(ENUM_TABJOINS.AdContSi_Com_ItemProcSi, EnumJoinType.INNER, "", "", "") & vbCrLf &
                      strWhere
 
             f.ExecuteSql(strSql, Nothing, CommandTypeEnum.adCmdText, 0)
@@ -1126,21 +1126,21 @@ Namespace MobileIntegration.AplicacaoMaterial.Utilitarios
 
             strSql = " DELETE FROM AdContSI" & vbCrLf &
                      "    FROM AdContSI" & vbCrLf &
-                     Relacionamentos.RetornarJOIN(ENUM_TABJOINS.RelAdSiToSiPend, EnumJoinType.INNER, "", "", "") & vbCrLf &
+                     Relacionamentos.RetornarJOIN(ENUM_TABJOINS.AdContSi_Com_ItemProcSi, EnumJoinType.INNER, "", "", "") & vbCrLf &
                      strWhere
 
             f.ExecuteSql(strSql, Nothing, CommandTypeEnum.adCmdText, 0)
 
             strSql = " DELETE FROM ProcVinc" & vbCrLf &
                      "    FROM ProcVinc" & vbCrLf &
-                     Relacionamentos.RetornarJOIN(ENUM_TABJOINS.RelProcVincToItemProcSI, EnumJoinType.INNER, "", "", "") & vbCrLf &
+                     Relacionamentos.RetornarJOIN(ENUM_TABJOINS.ProcVinc_Com_ItemProcSI, EnumJoinType.INNER, "", "", "") & vbCrLf &
                      strWhere
 
             f.ExecuteSql(strSql, Nothing, CommandTypeEnum.adCmdText, 0)
 
             strSql = " DELETE FROM SiSaida" & vbCrLf &
                      "    FROM Sisaida" & vbCrLf &
-                     Relacionamentos.RetornarJOIN(ENUM_TABJOINS.RelItemProcSISIPendSaida, EnumJoinType.INNER, "", "", "") & vbCrLf &
+                     Relacionamentos.RetornarJOIN(ENUM_TABJOINS.SiSaida_Com_ItemProcSi, EnumJoinType.INNER, "", "", "") & vbCrLf &
                      strWhere
 
             f.ExecuteSql(strSql, Nothing, CommandTypeEnum.adCmdText, 0)

@@ -139,9 +139,9 @@ Namespace EFDREINF.Eventos.Modelo
                     ' is registered only the first time it is built. DefineMetodoConsulta below
                     ' runs on every call, so each event rebinds its queries with its own keys.
                     If Not .TagConcluida(Tag, CodigoTag) Then
-                        .AdicionaDicionario(Tag, CodigoTag, NameOf(Classes.Contribuinte.ReinfEvtInfoContri.ideEvento), String.Empty, EnTipoColuna.EnTag, False)
-                        .AdicionaDicionario(Tag, CodigoTag, NameOf(Classes.Contribuinte.ReinfEvtInfoContri.ideContri), String.Empty, EnTipoColuna.EnTag, False)
-                        .AdicionaDicionario(Tag, CodigoTag, NameOf(Classes.Contribuinte.ReinfEvtInfoContri.infoContri), String.Empty, EnTipoColuna.EnTag, False)
+                        .AdicionaDicionario(Tag, CodigoTag, NameOf(Classes.Contribuinte.ReinfEvtInfoContri.ideEvento), String.Empty, EnumDicionario.EnTipoColuna.TipoComplexo, False)
+                        .AdicionaDicionario(Tag, CodigoTag, NameOf(Classes.Contribuinte.ReinfEvtInfoContri.ideContri), String.Empty, EnumDicionario.EnTipoColuna.TipoComplexo, False)
+                        .AdicionaDicionario(Tag, CodigoTag, NameOf(Classes.Contribuinte.ReinfEvtInfoContri.infoContri), String.Empty, EnumDicionario.EnTipoColuna.TipoComplexo, False)
                         ' Maps the event's id attribute to the column of the same name returned by
                         ' PreencherTagContribuinte.
                         .AdicionaDicionario(Tag, CodigoTag, "id", "id")
@@ -171,13 +171,13 @@ Namespace EFDREINF.Eventos.Modelo
                         ' only that block's children.
                         Select Case EventoReinf.AcaoEvento_evtr
                             Case EnAcaoEvento.Inclusao
-                                .AdicionaDicionario(Tag, CodigoTag, NameOf(Classes.Contribuinte.ReinfEvtInfoContriInfoContri.Item), String.Empty, EnTipoColuna.EnTagObjeto, False, GetType(Classes.Contribuinte.ReinfEvtInfoContriInfoContriInclusao), NameOf(Classes.Contribuinte.ReinfEvtInfoContriInfoContri.inclusao))
+                                .AdicionaDicionario(Tag, CodigoTag, NameOf(Classes.Contribuinte.ReinfEvtInfoContriInfoContri.Item), String.Empty, EnumDicionario.EnTipoColuna.Choice, False, GetType(Classes.Contribuinte.ReinfEvtInfoContriInfoContriInclusao), "inclusao")
                                 TagInclusao()
                             Case EnAcaoEvento.Alteracao
-                                .AdicionaDicionario(Tag, CodigoTag, NameOf(Classes.Contribuinte.ReinfEvtInfoContriInfoContri.Item), String.Empty, EnTipoColuna.EnTagObjeto, False, GetType(Classes.Contribuinte.ReinfEvtInfoContriInfoContriAlteracao), NameOf(Classes.Contribuinte.ReinfEvtInfoContriInfoContri.alteracao))
+                                .AdicionaDicionario(Tag, CodigoTag, NameOf(Classes.Contribuinte.ReinfEvtInfoContriInfoContri.Item), String.Empty, EnumDicionario.EnTipoColuna.Choice, False, GetType(Classes.Contribuinte.ReinfEvtInfoContriInfoContriAlteracao), "alteracao")
                                 TagAlteracao()
                             Case EnAcaoEvento.Exclusao
-                                .AdicionaDicionario(Tag, CodigoTag, NameOf(Classes.Contribuinte.ReinfEvtInfoContriInfoContri.Item), String.Empty, EnTipoColuna.EnTagObjeto, False, GetType(Classes.Contribuinte.ReinfEvtInfoContriInfoContriExclusao), NameOf(Classes.Contribuinte.ReinfEvtInfoContriInfoContri.exclusao))
+                                .AdicionaDicionario(Tag, CodigoTag, NameOf(Classes.Contribuinte.ReinfEvtInfoContriInfoContri.Item), String.Empty, EnumDicionario.EnTipoColuna.Choice, False, GetType(Classes.Contribuinte.ReinfEvtInfoContriInfoContriExclusao), "exclusao")
                                 TagExclusao()
                         End Select
                         .TagConcluida(Tag, CodigoTag) = True
@@ -196,8 +196,8 @@ Namespace EFDREINF.Eventos.Modelo
                     Tag = "inclusao"
                     CodigoTag = "ReinfEvtInfoContriInfoContriInclusao"
                     If Not .TagConcluida(Tag, CodigoTag) Then
-                        .AdicionaDicionario(Tag, CodigoTag, NameOf(Classes.Contribuinte.ReinfEvtInfoContriInfoContriInclusao.idePeriodo), String.Empty, EnTipoColuna.EnTag, False)
-                        .AdicionaDicionario(Tag, CodigoTag, NameOf(Classes.Contribuinte.ReinfEvtInfoContriInfoContriInclusao.infoCadastro), String.Empty, EnTipoColuna.EnTag, False)
+                        .AdicionaDicionario(Tag, CodigoTag, NameOf(Classes.Contribuinte.ReinfEvtInfoContriInfoContriInclusao.idePeriodo), String.Empty, EnumDicionario.EnTipoColuna.TipoComplexo, False)
+                        .AdicionaDicionario(Tag, CodigoTag, NameOf(Classes.Contribuinte.ReinfEvtInfoContriInfoContriInclusao.infoCadastro), String.Empty, EnumDicionario.EnTipoColuna.TipoComplexo, False)
                         .TagConcluida(Tag, CodigoTag) = True
                     End If
                     .DefineMetodoConsulta(Tag, CodigoTag, gerConsulta, NameOf(GerConsultasEventos.ConsultarInformacoesCadastroContribuinte), EventoReinf.Empresa_evtr)
@@ -218,9 +218,9 @@ Namespace EFDREINF.Eventos.Modelo
                     Tag = "alteracao"
                     CodigoTag = "ReinfEvtInfoContriInfoContriAlteracao"
                     If Not .TagConcluida(Tag, CodigoTag) Then
-                        .AdicionaDicionario(Tag, CodigoTag, NameOf(Classes.Contribuinte.ReinfEvtInfoContriInfoContriAlteracao.idePeriodo), String.Empty, EnTipoColuna.EnTag, False)
-                        .AdicionaDicionario(Tag, CodigoTag, NameOf(Classes.Contribuinte.ReinfEvtInfoContriInfoContriAlteracao.infoCadastro), String.Empty, EnTipoColuna.EnTag, False)
-                        .AdicionaDicionario(Tag, CodigoTag, NameOf(Classes.Contribuinte.ReinfEvtInfoContriInfoContriAlteracao.novaValidade), String.Empty, EnTipoColuna.EnTag, False)
+                        .AdicionaDicionario(Tag, CodigoTag, NameOf(Classes.Contribuinte.ReinfEvtInfoContriInfoContriAlteracao.idePeriodo), String.Empty, EnumDicionario.EnTipoColuna.TipoComplexo, False)
+                        .AdicionaDicionario(Tag, CodigoTag, NameOf(Classes.Contribuinte.ReinfEvtInfoContriInfoContriAlteracao.infoCadastro), String.Empty, EnumDicionario.EnTipoColuna.TipoComplexo, False)
+                        .AdicionaDicionario(Tag, CodigoTag, NameOf(Classes.Contribuinte.ReinfEvtInfoContriInfoContriAlteracao.novaValidade), String.Empty, EnumDicionario.EnTipoColuna.TipoComplexo, False)
                         .TagConcluida(Tag, CodigoTag) = True
                     End If
                     .DefineMetodoConsulta(Tag, CodigoTag, gerConsulta, NameOf(GerConsultasEventos.ConsultarInformacoesCadastroContribuinte), EventoReinf.Empresa_evtr)
@@ -242,7 +242,7 @@ Namespace EFDREINF.Eventos.Modelo
                     Tag = "exclusao"
                     CodigoTag = "ReinfEvtInfoContriInfoContriExclusao"
                     If Not .TagConcluida(Tag, CodigoTag) Then
-                        .AdicionaDicionario(Tag, CodigoTag, NameOf(Classes.Contribuinte.ReinfEvtInfoContriInfoContriExclusao.idePeriodo), String.Empty, EnTipoColuna.EnTag, False)
+                        .AdicionaDicionario(Tag, CodigoTag, NameOf(Classes.Contribuinte.ReinfEvtInfoContriInfoContriExclusao.idePeriodo), String.Empty, EnumDicionario.EnTipoColuna.TipoComplexo, False)
                         .TagConcluida(Tag, CodigoTag) = True
                     End If
                     ' Deletion binds this block's query with Nothing instead of the company. Only
@@ -265,10 +265,10 @@ Namespace EFDREINF.Eventos.Modelo
                         ' Tag names and source columns differ here: iniValid reads column
                         ' iniValidadeREINF, while fimValid reads fimValid. Both are then passed
                         ' through ReinfUtil.FormataDataPadraoREINF.
-                        .AdicionaDicionario(Tag, CodigoTag, NameOf(Classes.Contribuinte.TIdePeriodo.iniValid), "iniValidadeREINF", , False)
-                        .AdicionaDicionario(Tag, CodigoTag, NameOf(Classes.Contribuinte.TIdePeriodo.fimValid), "fimValid", , False)
-                        .AdicionaFormatoItemTag(Tag, CodigoTag, NameOf(Classes.Contribuinte.TIdePeriodo.iniValid), Nothing, GetType(ReinfUtil), "FormataDataPadraoREINF")
-                        .AdicionaFormatoItemTag(Tag, CodigoTag, NameOf(Classes.Contribuinte.TIdePeriodo.fimValid), Nothing, GetType(ReinfUtil), "FormataDataPadraoREINF")
+                        .AdicionaDicionario(Tag, CodigoTag, NameOf(Classes.Tipos.TIdePeriodo.iniValid), "iniValidadeREINF", , False)
+                        .AdicionaDicionario(Tag, CodigoTag, NameOf(Classes.Tipos.TIdePeriodo.fimValid), "fimValid", , False)
+                        .AdicionaFormatoItemTag(Tag, CodigoTag, NameOf(Classes.Tipos.TIdePeriodo.iniValid), Nothing, GetType(ReinfUtil), "FormataDataPadraoREINF")
+                        .AdicionaFormatoItemTag(Tag, CodigoTag, NameOf(Classes.Tipos.TIdePeriodo.fimValid), Nothing, GetType(ReinfUtil), "FormataDataPadraoREINF")
                         .TagConcluida(Tag, CodigoTag) = True
                     End If
                     ' This uses the same query and arguments as infoCadastro and infoEFR, so the
@@ -298,19 +298,19 @@ Namespace EFDREINF.Eventos.Modelo
                     End Select
                     If Not .TagConcluida(Tag, CodigoTag) Then
                         ' classTrib is read as text; the indicators below are read as integers.
-                        .AdicionaDicionario(Tag, CodigoTag, NameOf(Classes.Contribuinte.TInfoCadastro.classTrib), "classTrib", , False)
-                        .AdicionaDicionario(Tag, CodigoTag, NameOf(Classes.Contribuinte.TInfoCadastro.indEscrituracao), "indEscrituracao", EnTipoColuna.EnInteiro, False)
+                        .AdicionaDicionario(Tag, CodigoTag, NameOf(Classes.Contribuinte.ReinfEvtInfoContriInfoContriInclusaoInfoCadastro.classTrib), "classTrib", , False)
+                        .AdicionaDicionario(Tag, CodigoTag, NameOf(Classes.Contribuinte.ReinfEvtInfoContriInfoContriInclusaoInfoCadastro.indEscrituracao), "indEscrituracao", EnumDicionario.EnTipoColuna.UInt32, False)
                         ' indDesoneracao is read from column indDesoneracaoFolha, and
                         ' indAcordoIsenMulta from indAcordoIsenMultaReinf. Renaming either column
                         ' breaks only the value mapping, not the tag.
-                        .AdicionaDicionario(Tag, CodigoTag, NameOf(Classes.Contribuinte.TInfoCadastro.indDesoneracao), "indDesoneracaoFolha", EnTipoColuna.EnInteiro, False)
-                        .AdicionaDicionario(Tag, CodigoTag, NameOf(Classes.Contribuinte.TInfoCadastro.indAcordoIsenMulta), "indAcordoIsenMultaReinf", EnTipoColuna.EnInteiro, False)
-                        .AdicionaDicionario(Tag, CodigoTag, NameOf(Classes.Contribuinte.TInfoCadastro.indSitPJ), "indSitPJ", EnTipoColuna.EnInteiro, False)
-                        .AdicionaDicionario(Tag, CodigoTag, NameOf(Classes.Contribuinte.TInfoCadastro.contato), "", EnTipoColuna.EnTag, False)
+                        .AdicionaDicionario(Tag, CodigoTag, NameOf(Classes.Contribuinte.ReinfEvtInfoContriInfoContriInclusaoInfoCadastro.indDesoneracao), "indDesoneracaoFolha", EnumDicionario.EnTipoColuna.UInt32, False)
+                        .AdicionaDicionario(Tag, CodigoTag, NameOf(Classes.Contribuinte.ReinfEvtInfoContriInfoContriInclusaoInfoCadastro.indAcordoIsenMulta), "indAcordoIsenMultaReinf", EnumDicionario.EnTipoColuna.UInt32, False)
+                        .AdicionaDicionario(Tag, CodigoTag, NameOf(Classes.Contribuinte.ReinfEvtInfoContriInfoContriInclusaoInfoCadastro.indSitPJ), "indSitPJ", EnumDicionario.EnTipoColuna.UInt32, False)
+                        .AdicionaDicionario(Tag, CodigoTag, NameOf(Classes.Contribuinte.ReinfEvtInfoContriInfoContriInclusaoInfoCadastro.contato), "", EnumDicionario.EnTipoColuna.TipoComplexo, False)
                         ' softHouse is registered as a list, so several vendor entries can be
                         ' emitted. contato and infoEFR are registered as single tags.
-                        .AdicionaDicionario(Tag, CodigoTag, NameOf(Classes.Contribuinte.TInfoCadastro.softHouse), "", EnTipoColuna.EnTagLista, False)
-                        .AdicionaDicionario(Tag, CodigoTag, NameOf(Classes.Contribuinte.TInfoCadastro.infoEFR), "", EnTipoColuna.EnTag, False)
+                        .AdicionaDicionario(Tag, CodigoTag, NameOf(Classes.Contribuinte.ReinfEvtInfoContriInfoContriInclusaoInfoCadastro.softHouse), "", EnumDicionario.EnTipoColuna.Lista, False)
+                        .AdicionaDicionario(Tag, CodigoTag, NameOf(Classes.Contribuinte.ReinfEvtInfoContriInfoContriInclusaoInfoCadastro.infoEFR), "", EnumDicionario.EnTipoColuna.TipoComplexo, False)
                         .TagConcluida(Tag, CodigoTag) = True
                     End If
                     .DefineMetodoConsulta(Tag, CodigoTag, gerConsulta, NameOf(GerConsultasEventos.ConsultarInfoContribuinte), EventoReinf.Empresa_evtr, DadosEvento.IndDesoneracaoFolhaCPRB)
@@ -337,11 +337,11 @@ Namespace EFDREINF.Eventos.Modelo
                             CodigoTag = "ReinfEvtInfoContriInfoContriAlteracaoInfoCadastroContato"
                     End Select
                     If Not .TagConcluida(Tag, CodigoTag) Then
-                        .AdicionaDicionario(Tag, CodigoTag, NameOf(Classes.Contribuinte.TInfoCadastroContato.nmCtt), "nmCtt", , False)
-                        .AdicionaDicionario(Tag, CodigoTag, NameOf(Classes.Contribuinte.TInfoCadastroContato.cpfCtt), "cpfCtt", , False)
-                        .AdicionaDicionario(Tag, CodigoTag, NameOf(Classes.Contribuinte.TInfoCadastroContato.foneFixo), "foneFixo", , False)
-                        .AdicionaDicionario(Tag, CodigoTag, NameOf(Classes.Contribuinte.TInfoCadastroContato.foneCel), "foneCel", , False)
-                        .AdicionaDicionario(Tag, CodigoTag, NameOf(Classes.Contribuinte.TInfoCadastroContato.email), "email", , False)
+                        .AdicionaDicionario(Tag, CodigoTag, NameOf(Classes.Contribuinte.ReinfEvtInfoContriInfoContriInclusaoInfoCadastroContato.nmCtt), "nmCtt", , False)
+                        .AdicionaDicionario(Tag, CodigoTag, NameOf(Classes.Contribuinte.ReinfEvtInfoContriInfoContriInclusaoInfoCadastroContato.cpfCtt), "cpfCtt", , False)
+                        .AdicionaDicionario(Tag, CodigoTag, NameOf(Classes.Contribuinte.ReinfEvtInfoContriInfoContriInclusaoInfoCadastroContato.foneFixo), "foneFixo", , False)
+                        .AdicionaDicionario(Tag, CodigoTag, NameOf(Classes.Contribuinte.ReinfEvtInfoContriInfoContriInclusaoInfoCadastroContato.foneCel), "foneCel", , False)
+                        .AdicionaDicionario(Tag, CodigoTag, NameOf(Classes.Contribuinte.ReinfEvtInfoContriInfoContriInclusaoInfoCadastroContato.email), "email", , False)
                         .TagConcluida(Tag, CodigoTag) = True
                     End If
                     .DefineMetodoConsulta(Tag, CodigoTag, gerConsulta, NameOf(GerConsultasEventos.ConsultarInfoContatos), EventoReinf.Empresa_evtr)
@@ -365,8 +365,8 @@ Namespace EFDREINF.Eventos.Modelo
                             CodigoTag = "ReinfEvtInfoContriInfoContriAlteracaoInfoCadastroInfoEFR"
                     End Select
                     If Not .TagConcluida(Tag, CodigoTag) Then
-                        .AdicionaDicionario(Tag, CodigoTag, NameOf(Classes.Contribuinte.InfoEFR.ideEFR), "ideEFR", , False)
-                        .AdicionaDicionario(Tag, CodigoTag, NameOf(Classes.Contribuinte.InfoEFR.cnpjEFR), "cnpjEFR", , False)
+                        .AdicionaDicionario(Tag, CodigoTag, NameOf(Classes.Contribuinte.ReinfEvtInfoContriInfoContriInclusaoInfoCadastroInfoEFR.ideEFR), "ideEFR", , False)
+                        .AdicionaDicionario(Tag, CodigoTag, NameOf(Classes.Contribuinte.ReinfEvtInfoContriInfoContriInclusaoInfoCadastroInfoEFR.cnpjEFR), "cnpjEFR", , False)
                         .TagConcluida(Tag, CodigoTag) = True
                     End If
                     .DefineMetodoConsulta(Tag, CodigoTag, gerConsulta, NameOf(GerConsultasEventos.ConsultarInfoContribuinte), EventoReinf.Empresa_evtr, DadosEvento.IndDesoneracaoFolhaCPRB)
@@ -390,11 +390,11 @@ Namespace EFDREINF.Eventos.Modelo
                             CodigoTag = "ReinfEvtInfoContriInfoContriAlteracaoInfoCadastroSoftHouse"
                     End Select
                     If Not .TagConcluida(Tag, CodigoTag) Then
-                        .AdicionaDicionario(Tag, CodigoTag, NameOf(Classes.Contribuinte.Softwarehouse.cnpjSoftHouse), "cnpjSoftHouse", , False)
-                        .AdicionaDicionario(Tag, CodigoTag, NameOf(Classes.Contribuinte.Softwarehouse.nmRazao), "nmRazao", , False)
-                        .AdicionaDicionario(Tag, CodigoTag, NameOf(Classes.Contribuinte.Softwarehouse.nmCont), "nmCont", , False)
-                        .AdicionaDicionario(Tag, CodigoTag, NameOf(Classes.Contribuinte.Softwarehouse.telefone), "telefone", , False)
-                        .AdicionaDicionario(Tag, CodigoTag, NameOf(Classes.Contribuinte.Softwarehouse.email), "email", , False)
+                        .AdicionaDicionario(Tag, CodigoTag, NameOf(Classes.Contribuinte.ReinfEvtInfoContriInfoContriInclusaoInfoCadastroSoftHouse.cnpjSoftHouse), "cnpjSoftHouse", , False)
+                        .AdicionaDicionario(Tag, CodigoTag, NameOf(Classes.Contribuinte.ReinfEvtInfoContriInfoContriInclusaoInfoCadastroSoftHouse.nmRazao), "nmRazao", , False)
+                        .AdicionaDicionario(Tag, CodigoTag, NameOf(Classes.Contribuinte.ReinfEvtInfoContriInfoContriInclusaoInfoCadastroSoftHouse.nmCont), "nmCont", , False)
+                        .AdicionaDicionario(Tag, CodigoTag, NameOf(Classes.Contribuinte.ReinfEvtInfoContriInfoContriInclusaoInfoCadastroSoftHouse.telefone), "telefone", , False)
+                        .AdicionaDicionario(Tag, CodigoTag, NameOf(Classes.Contribuinte.ReinfEvtInfoContriInfoContriInclusaoInfoCadastroSoftHouse.email), "email", , False)
                         .TagConcluida(Tag, CodigoTag) = True
                     End If
                     ' The vendor query takes the registry id as well as the company. That id is

@@ -158,9 +158,9 @@ Namespace EFDREINF.Eventos.Modelo
                     ' first time; later calls skip straight to the per-event steps below.
                     If Not .TagConcluida(Tag) Then
 
-                        .AdicionaDicionario(Tag, TagClasse, "ideEvento", String.Empty, Utilitarios.Dicionario.EnumDicionario.EnTipoColuna.Tipo)
-                        .AdicionaDicionario(Tag, TagClasse, "ideContri", String.Empty, Utilitarios.Dicionario.EnumDicionario.EnTipoColuna.Tipo)
-                        .AdicionaDicionario(Tag, TagClasse, "infoExclusao", String.Empty, Utilitarios.Dicionario.EnumDicionario.EnTipoColuna.Tipo)
+                        .AdicionaDicionario(Tag, TagClasse, "ideEvento", String.Empty, Comp.Utilitarios.Dicionario.EnumDicionario.EnTipoColuna.TipoComplexo)
+                        .AdicionaDicionario(Tag, TagClasse, "ideContri", String.Empty, Comp.Utilitarios.Dicionario.EnumDicionario.EnTipoColuna.TipoComplexo)
+                        .AdicionaDicionario(Tag, TagClasse, "infoExclusao", String.Empty, Comp.Utilitarios.Dicionario.EnumDicionario.EnTipoColuna.TipoComplexo)
 
                         .AdicionaDicionario(Tag, TagClasse, "id", "id")
 
@@ -193,7 +193,7 @@ Namespace EFDREINF.Eventos.Modelo
 
                     If Not .TagConcluida(Tag) Then
 
-                        .AdicionaDicionario(Tag, TagClasse, "tpEvento", "tpEvento", Utilitarios.Dicionario.EnumDicionario.EnTipoColuna.Constante)
+                        .AdicionaDicionario(Tag, TagClasse, "tpEvento", "tpEvento", Comp.Utilitarios.Dicionario.EnumDicionario.EnTipoColuna.Texto)
                         .AdicionaDicionario(Tag, TagClasse, "nrRecEvt", "nrRecEvt")
                         .AdicionaDicionario(Tag, TagClasse, "perApur", "perApur")
 

@@ -135,10 +135,10 @@ Namespace EFDREINF.Eventos.Modelo
                     ' The tag layout is registered only once. The query binding below sits outside
                     ' this check, so it is redone on every call with the current event's values.
                     If Not .TagConcluida(TagPrincipal) Then
-                        .AdicionaDicionario(TagPrincipal, nomeClasse, "ideEvento", "ideEvento", Utilitarios.Dicionario.EnumDicionario.EnTipoColuna.TagClasse)
-                        .AdicionaDicionario(TagPrincipal, nomeClasse, "ideContri", "ideContri", Utilitarios.Dicionario.EnumDicionario.EnTipoColuna.TagClasse)
-                        .AdicionaDicionario(TagPrincipal, nomeClasse, "ideRespInf", "ideRespInf", Utilitarios.Dicionario.EnumDicionario.EnTipoColuna.TagClasse)
-                        .AdicionaDicionario(TagPrincipal, nomeClasse, "infoFech", "infoFech", Utilitarios.Dicionario.EnumDicionario.EnTipoColuna.TagClasse)
+                        .AdicionaDicionario(TagPrincipal, nomeClasse, "ideEvento", "ideEvento", Comp.Utilitarios.Dicionario.EnumDicionario.EnTipoColuna.TipoComplexo)
+                        .AdicionaDicionario(TagPrincipal, nomeClasse, "ideContri", "ideContri", Comp.Utilitarios.Dicionario.EnumDicionario.EnTipoColuna.TipoComplexo)
+                        .AdicionaDicionario(TagPrincipal, nomeClasse, "ideRespInf", "ideRespInf", Comp.Utilitarios.Dicionario.EnumDicionario.EnTipoColuna.TipoComplexo)
+                        .AdicionaDicionario(TagPrincipal, nomeClasse, "infoFech", "infoFech", Comp.Utilitarios.Dicionario.EnumDicionario.EnTipoColuna.TipoComplexo)
                         .AdicionaDicionario(TagPrincipal, nomeClasse, "id", "id")
                         .TagConcluida(TagPrincipal) = True
                     End If

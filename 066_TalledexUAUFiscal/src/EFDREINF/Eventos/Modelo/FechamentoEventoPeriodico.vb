@@ -131,10 +131,10 @@ Namespace EFDREINF.Eventos.Modelo
                     ' The layout is registered once. The query binding after this block runs on
                     ' every call, so it always carries the current event's IdRegistro_evtr.
                     If Not .TagConcluida(TagPrincipal) Then
-                        .AdicionaDicionario(TagPrincipal, nomeClasse, "ideEvento", "ideEvento", Utilitarios.Dicionario.EnumDicionario.EnTipoColuna.TagClasse)
-                        .AdicionaDicionario(TagPrincipal, nomeClasse, "ideContri", "ideContri", Utilitarios.Dicionario.EnumDicionario.EnTipoColuna.TagClasse)
-                        .AdicionaDicionario(TagPrincipal, nomeClasse, "ideRespInf", "ideRespInf", Utilitarios.Dicionario.EnumDicionario.EnTipoColuna.TagClasse)
-                        .AdicionaDicionario(TagPrincipal, nomeClasse, "infoFech", "infoFech", Utilitarios.Dicionario.EnumDicionario.EnTipoColuna.TagClasse)
+                        .AdicionaDicionario(TagPrincipal, nomeClasse, "ideEvento", "ideEvento", Comp.Utilitarios.Dicionario.EnumDicionario.EnTipoColuna.TipoComplexo)
+                        .AdicionaDicionario(TagPrincipal, nomeClasse, "ideContri", "ideContri", Comp.Utilitarios.Dicionario.EnumDicionario.EnTipoColuna.TipoComplexo)
+                        .AdicionaDicionario(TagPrincipal, nomeClasse, "ideRespInf", "ideRespInf", Comp.Utilitarios.Dicionario.EnumDicionario.EnTipoColuna.TipoComplexo)
+                        .AdicionaDicionario(TagPrincipal, nomeClasse, "infoFech", "infoFech", Comp.Utilitarios.Dicionario.EnumDicionario.EnTipoColuna.TipoComplexo)
                         .AdicionaDicionario(TagPrincipal, nomeClasse, "id", "id")
 
                         .TagConcluida(TagPrincipal) = True

@@ -166,9 +166,9 @@ Namespace EFDREINF.Eventos.Modelo
                     ' mappings are added only once. DefineMetodoConsulta sits outside the guard
                     ' because it binds the current instance and registration id on every call.
                     If (Not .TagConcluida(tabela)) Then
-                        .AdicionaDicionario(tabela, propClasse, "ideEvento", String.Empty, EnumDicionario.EnTipoColuna.Tag)
-                        .AdicionaDicionario(tabela, propClasse, "ideContri", String.Empty, EnumDicionario.EnTipoColuna.Tag)
-                        .AdicionaDicionario(tabela, propClasse, "infoCPRB", String.Empty, EnumDicionario.EnTipoColuna.Tag)
+                        .AdicionaDicionario(tabela, propClasse, "ideEvento", String.Empty, EnumDicionario.EnTipoColuna.TipoComplexo)
+                        .AdicionaDicionario(tabela, propClasse, "ideContri", String.Empty, EnumDicionario.EnTipoColuna.TipoComplexo)
+                        .AdicionaDicionario(tabela, propClasse, "infoCPRB", String.Empty, EnumDicionario.EnTipoColuna.TipoComplexo)
 
                         .AdicionaDicionario(tabela, propClasse, "id", "id")
 
@@ -198,7 +198,7 @@ Namespace EFDREINF.Eventos.Modelo
                     Tabela = "infoCPRB"
                     PropClasse = "ReinfEvtCPRBInfoCPRB"
                     If (Not Dicionario.TagConcluida(Tabela)) Then
-                        .AdicionaDicionario(Tabela, PropClasse, "ideEstab", String.Empty, EnumDicionario.EnTipoColuna.Tag)
+                        .AdicionaDicionario(Tabela, PropClasse, "ideEstab", String.Empty, EnumDicionario.EnTipoColuna.TipoComplexo)
 
                         .TagConcluida(Tabela) = True
                     End If
@@ -233,7 +233,7 @@ Namespace EFDREINF.Eventos.Modelo
 
                         ' tipoCod is a list: one child element per row of
                         ' ConsultarInfoEstabTipoCod.
-                        .AdicionaDicionario(Tabela, PropClasse, "tipoCod", String.Empty, EnumDicionario.EnTipoColuna.TagLista)
+                        .AdicionaDicionario(Tabela, PropClasse, "tipoCod", String.Empty, EnumDicionario.EnTipoColuna.Lista)
 
                         ' Formatters are ReinfUtil methods named by string. The CNPJ and the
                         ' totals are emitted in the REINF text format, not as raw column values.
@@ -270,8 +270,8 @@ Namespace EFDREINF.Eventos.Modelo
                         .AdicionaDicionario(Tabela, PropClasse, "vlrCPRBapur", "vlrCPRBapur")
 
                         ' tipoAjuste and infoProc are both repeatable children of each tipoCod.
-                        .AdicionaDicionario(Tabela, PropClasse, "tipoAjuste", String.Empty, EnumDicionario.EnTipoColuna.TagLista)
-                        .AdicionaDicionario(Tabela, PropClasse, "infoProc", String.Empty, EnumDicionario.EnTipoColuna.TagLista)
+                        .AdicionaDicionario(Tabela, PropClasse, "tipoAjuste", String.Empty, EnumDicionario.EnTipoColuna.Lista)
+                        .AdicionaDicionario(Tabela, PropClasse, "infoProc", String.Empty, EnumDicionario.EnTipoColuna.Lista)
 
                         .AdicionaFormatoItemTag(Tabela, PropClasse, "vlrRecBrutaAtiv", Nothing, GetType(Utils.ReinfUtil), "FormatarValorPadraoREINF", Nothing)
                         .AdicionaFormatoItemTag(Tabela, PropClasse, "vlrExcRecBruta", Nothing, GetType(Utils.ReinfUtil), "FormatarValorPadraoREINF", Nothing)
@@ -305,7 +305,7 @@ Namespace EFDREINF.Eventos.Modelo
                         .AdicionaDicionario(Tabela, PropClasse, "tpProc", "tpProc", EnumDicionario.EnTipoColuna.Inteiro)
                         .AdicionaDicionario(Tabela, PropClasse, "nrProc", "nrProc")
                         ' codSusp is mapped as a long integer.
-                        .AdicionaDicionario(Tabela, PropClasse, "codSusp", "codSusp", EnumDicionario.EnTipoColuna.Longo)
+                        .AdicionaDicionario(Tabela, PropClasse, "codSusp", "codSusp", EnumDicionario.EnTipoColuna.Texto)
                         .AdicionaDicionario(Tabela, PropClasse, "vlrCPRBSusp", "vlrCPRBSusp")
                     End If
 

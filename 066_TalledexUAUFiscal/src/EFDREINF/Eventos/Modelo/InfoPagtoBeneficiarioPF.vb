@@ -166,10 +166,10 @@ Namespace EFDREINF.Eventos.Modelo
                     If Not .TagConcluida(tag) Then
                         ' Entries of type Tag name a child group rather than a value; each child
                         ' is registered by the calls after the query binding.
-                        .AdicionaDicionario(tag, objeto, "ideEvento", "ideEvento", EnumDicionario.EnTipoColuna.Tag, False)
+                        .AdicionaDicionario(tag, objeto, "ideEvento", "ideEvento", EnumDicionario.EnTipoColuna.TipoComplexo, False)
 
-                        .AdicionaDicionario(tag, objeto, "ideContri", "ideContri", EnumDicionario.EnTipoColuna.Tag, False)
-                        .AdicionaDicionario(tag, objeto, "ideEstab", "ideEstab", EnumDicionario.EnTipoColuna.Tag, False)
+                        .AdicionaDicionario(tag, objeto, "ideContri", "ideContri", EnumDicionario.EnTipoColuna.TipoComplexo, False)
+                        .AdicionaDicionario(tag, objeto, "ideEstab", "ideEstab", EnumDicionario.EnTipoColuna.TipoComplexo, False)
 
                         ' id is the only plain value at the root; it is read from the result of
                         ' PreencherTagContribuinte.
@@ -256,7 +256,7 @@ Namespace EFDREINF.Eventos.Modelo
                         .AdicionaDicionario(tag, objeto, "tpInsc", "TipoInsc_emp", EnumDicionario.EnTipoColuna.Inteiro, False)
                         .AdicionaDicionario(tag, objeto, "nrInsc", "CGC_emp", EnumDicionario.EnTipoColuna.Texto, False)
 
-                        .AdicionaDicionario(tag, objeto, "infoComplContri", "infoComplContri", EnumDicionario.EnTipoColuna.Tag, False)
+                        .AdicionaDicionario(tag, objeto, "infoComplContri", "infoComplContri", EnumDicionario.EnTipoColuna.TipoComplexo, False)
 
                         ' nrInsc is passed through ReinfUtil.RetornarBaseCNPJ before output.
                         .AdicionaFormatoItemTag(tag, objeto, "nrInsc", Nothing, GetType(ReinfUtil), "RetornarBaseCNPJ")
@@ -318,7 +318,7 @@ Namespace EFDREINF.Eventos.Modelo
                     If Not Dicionario.TagConcluida(tag) Then
                         .AdicionaDicionario(tag, objeto, "tpInscEstab", "tpInscEstab", EnumDicionario.EnTipoColuna.Inteiro, False)
                         .AdicionaDicionario(tag, objeto, "nrInscEstab", "nrInscEstab", EnumDicionario.EnTipoColuna.Texto, False)
-                        .AdicionaDicionario(tag, objeto, "ideBenef", "ideBenef", EnumDicionario.EnTipoColuna.Tag, False)
+                        .AdicionaDicionario(tag, objeto, "ideBenef", "ideBenef", EnumDicionario.EnTipoColuna.TipoComplexo, False)
 
 
                         .TagConcluida(tag) = True
@@ -474,9 +474,9 @@ Namespace EFDREINF.Eventos.Modelo
                         .AdicionaDicionario(tag, objeto, "rendIsento", String.Empty, EnumDicionario.EnTipoColuna.Objeto, False)
                         .AdicionaDicionario(tag, objeto, "infoProcRet", String.Empty, EnumDicionario.EnTipoColuna.Objeto, False)
 
-                        .AdicionaDicionario(tag, objeto, "infoRRA", "infoRRA", EnumDicionario.EnTipoColuna.Tag, False)
-                        .AdicionaDicionario(tag, objeto, "infoProcJud", "infoProcJud", EnumDicionario.EnTipoColuna.Tag, False)
-                        .AdicionaDicionario(tag, objeto, "infoPgtoExt", "infoPgtoExt", EnumDicionario.EnTipoColuna.Tag, False)
+                        .AdicionaDicionario(tag, objeto, "infoRRA", "infoRRA", EnumDicionario.EnTipoColuna.TipoComplexo, False)
+                        .AdicionaDicionario(tag, objeto, "infoProcJud", "infoProcJud", EnumDicionario.EnTipoColuna.TipoComplexo, False)
+                        .AdicionaDicionario(tag, objeto, "infoPgtoExt", "infoPgtoExt", EnumDicionario.EnTipoColuna.TipoComplexo, False)
 
 
                         .TagConcluida(tag) = True
@@ -531,7 +531,7 @@ Namespace EFDREINF.Eventos.Modelo
                         .AdicionaDicionario(tag, objeto, "infoEntid", "infoEntid", EnumDicionario.EnTipoColuna.Texto, False)
                         .AdicionaDicionario(tag, objeto, "nrInscPrevComp", "nrInscPrevComp", EnumDicionario.EnTipoColuna.Texto, False)
                         .AdicionaDicionario(tag, objeto, "vlrPatrocFunp", "vlrPatrocFunp", EnumDicionario.EnTipoColuna.Texto, False)
-                        .AdicionaDicionario(tag, objeto, "benefPen", "benefPen", EnumDicionario.EnTipoColuna.Tag, False)
+                        .AdicionaDicionario(tag, objeto, "benefPen", "benefPen", EnumDicionario.EnTipoColuna.TipoComplexo, False)
 
                         .TagConcluida(tag) = True
                     End If
@@ -716,7 +716,7 @@ Namespace EFDREINF.Eventos.Modelo
                         .AdicionaDicionario(tag, objeto, "descRRA", "descRRA", EnumDicionario.EnTipoColuna.Texto, False)
                         .AdicionaDicionario(tag, objeto, "qtdMesesRRA", "qtdMesesRRA", EnumDicionario.EnTipoColuna.Texto, False)
                         .AdicionaDicionario(tag, objeto, "cnpjOrigRecurso", "cnpjOrigRecurso", EnumDicionario.EnTipoColuna.Texto, False)
-                        .AdicionaDicionario(tag, objeto, "despProcJud", "despProcJud", EnumDicionario.EnTipoColuna.Tag, False)
+                        .AdicionaDicionario(tag, objeto, "despProcJud", "despProcJud", EnumDicionario.EnTipoColuna.TipoComplexo, False)
 
 
                         .TagConcluida(tag) = True
@@ -806,7 +806,7 @@ Namespace EFDREINF.Eventos.Modelo
                         .AdicionaDicionario(tag, objeto, "cnpjOrigRecurso", "cnpjOrigRecurso", EnumDicionario.EnTipoColuna.Texto, False)
                         .AdicionaDicionario(tag, objeto, "desc", "desc", EnumDicionario.EnTipoColuna.Texto, False)
 
-                        .AdicionaDicionario(tag, objeto, "despProcJud", "despProcJud", EnumDicionario.EnTipoColuna.Tag, False)
+                        .AdicionaDicionario(tag, objeto, "despProcJud", "despProcJud", EnumDicionario.EnTipoColuna.TipoComplexo, False)
 
                         .TagConcluida(tag) = True
                     End If
@@ -889,7 +889,7 @@ Namespace EFDREINF.Eventos.Modelo
                         .AdicionaDicionario(tag, objeto, "indNIF", "indNIF", EnumDicionario.EnTipoColuna.Inteiro, False)
                         .AdicionaDicionario(tag, objeto, "nifBenef", "nifBenef", EnumDicionario.EnTipoColuna.Texto, False)
                         .AdicionaDicionario(tag, objeto, "frmTribut", "frmTribut", EnumDicionario.EnTipoColuna.Texto, False)
-                        .AdicionaDicionario(tag, objeto, "endExt", "endExt", EnumDicionario.EnTipoColuna.Tag, False)
+                        .AdicionaDicionario(tag, objeto, "endExt", "endExt", EnumDicionario.EnTipoColuna.TipoComplexo, False)
 
                         .TagConcluida(tag) = True
                     End If

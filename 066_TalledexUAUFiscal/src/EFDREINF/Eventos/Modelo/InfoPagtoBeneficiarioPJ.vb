@@ -183,9 +183,9 @@ Namespace EFDREINF.Eventos.Modelo
 
                         ' Agrupamento entries have no source column; they only mark where the
                         ' child groups filled below go inside the event.
-                        .AdicionaDicionario(tag, tagKey, "ideEvento", String.Empty, EnTipoColuna.Agrupamento)
-                        .AdicionaDicionario(tag, tagKey, "ideContri", String.Empty, EnTipoColuna.Agrupamento)
-                        .AdicionaDicionario(tag, tagKey, "ideEstab", String.Empty, EnTipoColuna.Agrupamento)
+                        .AdicionaDicionario(tag, tagKey, "ideEvento", String.Empty, Comp.Utilitarios.Dicionario.EnumDicionario.EnTipoColuna.TipoComplexo)
+                        .AdicionaDicionario(tag, tagKey, "ideContri", String.Empty, Comp.Utilitarios.Dicionario.EnumDicionario.EnTipoColuna.TipoComplexo)
+                        .AdicionaDicionario(tag, tagKey, "ideEstab", String.Empty, Comp.Utilitarios.Dicionario.EnumDicionario.EnTipoColuna.TipoComplexo)
                         .AdicionaDicionario(tag, tagKey, "id", "id")
 
                         .TagConcluida(tag) = True
@@ -229,11 +229,11 @@ Namespace EFDREINF.Eventos.Modelo
 
                     If Not .TagConcluida(tag, tagKey) Then
 
-                        .AdicionaDicionario(tag, tagKey, "indRetif", "indRetif", EnTipoColuna.Enumerador)
+                        .AdicionaDicionario(tag, tagKey, "indRetif", "indRetif", Comp.Utilitarios.Dicionario.EnumDicionario.EnTipoColuna.Byte)
                         .AdicionaDicionario(tag, tagKey, "nrRecibo", "nrRecibo")
                         .AdicionaDicionario(tag, tagKey, "perApur", "perApur")
-                        .AdicionaDicionario(tag, tagKey, "tpAmb", "tpAmb", EnTipoColuna.Enumerador)
-                        .AdicionaDicionario(tag, tagKey, "procEmi", "procEmi", EnTipoColuna.Enumerador)
+                        .AdicionaDicionario(tag, tagKey, "tpAmb", "tpAmb", Comp.Utilitarios.Dicionario.EnumDicionario.EnTipoColuna.Byte)
+                        .AdicionaDicionario(tag, tagKey, "procEmi", "procEmi", Comp.Utilitarios.Dicionario.EnumDicionario.EnTipoColuna.Byte)
                         .AdicionaDicionario(tag, tagKey, "verProc", "verProc")
 
                         ' perApur is passed through ReinfUtil.FormataDataPadraoREINF before it is
@@ -276,9 +276,9 @@ Namespace EFDREINF.Eventos.Modelo
 
                     If Not .TagConcluida(tag, tagKey) Then
 
-                        .AdicionaDicionario(tag, tagKey, "tpInsc", "TipoInsc_emp", EnTipoColuna.Enumerador)
+                        .AdicionaDicionario(tag, tagKey, "tpInsc", "TipoInsc_emp", Comp.Utilitarios.Dicionario.EnumDicionario.EnTipoColuna.Byte)
                         .AdicionaDicionario(tag, tagKey, "nrInsc", "CGC_emp")
-                        .AdicionaDicionario(tag, tagKey, "infoComplContri", String.Empty, EnTipoColuna.Agrupamento)
+                        .AdicionaDicionario(tag, tagKey, "infoComplContri", String.Empty, Comp.Utilitarios.Dicionario.EnumDicionario.EnTipoColuna.TipoComplexo)
 
                         ' nrInsc goes through ReinfUtil.RetornarBaseCNPJ, so the value written is
                         ' what that formatter returns for the company's CGC_emp.
@@ -349,9 +349,9 @@ Namespace EFDREINF.Eventos.Modelo
 
                     If Not Me.Dicionario.TagConcluida(tag) Then
 
-                        .AdicionaDicionario(tag, tagKey, "tpInscEstab", "tpInscEstab", EnTipoColuna.Enumerador)
+                        .AdicionaDicionario(tag, tagKey, "tpInscEstab", "tpInscEstab", Comp.Utilitarios.Dicionario.EnumDicionario.EnTipoColuna.Byte)
                         .AdicionaDicionario(tag, tagKey, "nrInscEstab", "nrInscEstab")
-                        .AdicionaDicionario(tag, tagKey, "ideBenef", "ideBenef", EnTipoColuna.Agrupamento)
+                        .AdicionaDicionario(tag, tagKey, "ideBenef", "ideBenef", Comp.Utilitarios.Dicionario.EnumDicionario.EnTipoColuna.TipoComplexo)
 
                         .TagConcluida(tag) = True
 
@@ -391,11 +391,11 @@ Namespace EFDREINF.Eventos.Modelo
 
                         .AdicionaDicionario(tag, tagKey, "cnpjBenef", "cnpjBenef")
                         .AdicionaDicionario(tag, tagKey, "nmBenef", "nmBenef")
-                        .AdicionaDicionario(tag, tagKey, "isenImun", "isenImun", EnTipoColuna.Enumerador)
+                        .AdicionaDicionario(tag, tagKey, "isenImun", "isenImun", Comp.Utilitarios.Dicionario.EnumDicionario.EnTipoColuna.Byte)
                         .AdicionaDicionario(tag, tagKey, "ideEvtAdic", "ideEvtAdic")
                         ' Complemento entries are filled by their own child query rather than by a
                         ' column of this row. idePgto is fed by ConsultarNatureza, bound below.
-                        .AdicionaDicionario(tag, tagKey, "idePgto", String.Empty, EnTipoColuna.Complemento)
+                        .AdicionaDicionario(tag, tagKey, "idePgto", String.Empty, Comp.Utilitarios.Dicionario.EnumDicionario.EnTipoColuna.Lista)
 
                         .TagConcluida(tag) = True
 
@@ -435,7 +435,7 @@ Namespace EFDREINF.Eventos.Modelo
 
                         .AdicionaDicionario(tag, tagKey, "natRend", "natRend")
                         .AdicionaDicionario(tag, tagKey, "observ", "observ")
-                        .AdicionaDicionario(tag, tagKey, "infoPgto", String.Empty, EnTipoColuna.Complemento)
+                        .AdicionaDicionario(tag, tagKey, "infoPgto", String.Empty, Comp.Utilitarios.Dicionario.EnumDicionario.EnTipoColuna.Lista)
 
                         .TagConcluida(tag) = True
 
@@ -469,21 +469,21 @@ Namespace EFDREINF.Eventos.Modelo
 
                     If Not Me.Dicionario.TagConcluida(tag) Then
 
-                        .AdicionaDicionario(tag, tagKey, "dtFG", "dtFG", EnTipoColuna.Data)
+                        .AdicionaDicionario(tag, tagKey, "dtFG", "dtFG", Comp.Utilitarios.Dicionario.EnumDicionario.EnTipoColuna.Data)
                         .AdicionaDicionario(tag, tagKey, "vlrBruto", "vlrBruto")
-                        .AdicionaDicionario(tag, tagKey, "indFciScp", "indFciScp", EnTipoColuna.Enumerador)
+                        .AdicionaDicionario(tag, tagKey, "indFciScp", "indFciScp", Comp.Utilitarios.Dicionario.EnumDicionario.EnTipoColuna.Byte)
                         .AdicionaDicionario(tag, tagKey, "nrInscFciScp", "nrInscFciScp")
                         .AdicionaDicionario(tag, tagKey, "percSCP", "percSCP")
                         .AdicionaDicionario(tag, tagKey, "indJud", "indJud")
                         .AdicionaDicionario(tag, tagKey, "paisResidExt", "paisResidExt")
-                        .AdicionaDicionario(tag, tagKey, "dtEscrCont", "dtEscrCont", EnTipoColuna.Data)
+                        .AdicionaDicionario(tag, tagKey, "dtEscrCont", "dtEscrCont", Comp.Utilitarios.Dicionario.EnumDicionario.EnTipoColuna.Data)
                         .AdicionaDicionario(tag, tagKey, "observ", "observ")
-                        .AdicionaDicionario(tag, tagKey, "retencoes", String.Empty, EnTipoColuna.Complemento)
-                        .AdicionaDicionario(tag, tagKey, "infoProcRet", String.Empty, EnTipoColuna.Complemento)
-                        .AdicionaDicionario(tag, tagKey, "infoProcJud", String.Empty, EnTipoColuna.Agrupamento)
+                        .AdicionaDicionario(tag, tagKey, "retencoes", String.Empty, Comp.Utilitarios.Dicionario.EnumDicionario.EnTipoColuna.Lista)
+                        .AdicionaDicionario(tag, tagKey, "infoProcRet", String.Empty, Comp.Utilitarios.Dicionario.EnumDicionario.EnTipoColuna.Lista)
+                        .AdicionaDicionario(tag, tagKey, "infoProcJud", String.Empty, Comp.Utilitarios.Dicionario.EnumDicionario.EnTipoColuna.TipoComplexo)
                         ' Unlike infoProcJud above, this grouping maps a source column of the same
                         ' name.
-                        .AdicionaDicionario(tag, tagKey, "infoPgtoExt", "infoPgtoExt", EnTipoColuna.Agrupamento)
+                        .AdicionaDicionario(tag, tagKey, "infoPgtoExt", "infoPgtoExt", Comp.Utilitarios.Dicionario.EnumDicionario.EnTipoColuna.TipoComplexo)
 
                         .TagConcluida(tag) = True
 
@@ -580,7 +580,7 @@ Namespace EFDREINF.Eventos.Modelo
 
                     If Not Me.Dicionario.TagConcluida(tag) Then
 
-                        .AdicionaDicionario(tag, tagKey, "tpProcRet", "tpProcRet", EnTipoColuna.Enumerador)
+                        .AdicionaDicionario(tag, tagKey, "tpProcRet", "tpProcRet", Comp.Utilitarios.Dicionario.EnumDicionario.EnTipoColuna.Byte)
                         .AdicionaDicionario(tag, tagKey, "nrProcRet", "nrProcRet")
                         .AdicionaDicionario(tag, tagKey, "codSusp", "codSusp")
                         .AdicionaDicionario(tag, tagKey, "vlrBaseSuspIR", "vlrBaseSuspIR")
@@ -625,10 +625,10 @@ Namespace EFDREINF.Eventos.Modelo
                     If Not Me.Dicionario.TagConcluida(tag) Then
 
                         .AdicionaDicionario(tag, tagKey, "nrProc", "nrProc")
-                        .AdicionaDicionario(tag, tagKey, "indOrigRec", "indOrigRec", EnTipoColuna.Enumerador)
+                        .AdicionaDicionario(tag, tagKey, "indOrigRec", "indOrigRec", Comp.Utilitarios.Dicionario.EnumDicionario.EnTipoColuna.Byte)
                         .AdicionaDicionario(tag, tagKey, "cnpjOrigRecurso", "cnpjOrigRecurso")
                         .AdicionaDicionario(tag, tagKey, "desc", "desc")
-                        .AdicionaDicionario(tag, tagKey, "despProcJud", "despProcJud", EnTipoColuna.Agrupamento)
+                        .AdicionaDicionario(tag, tagKey, "despProcJud", "despProcJud", Comp.Utilitarios.Dicionario.EnumDicionario.EnTipoColuna.TipoComplexo)
 
                         .TagConcluida(tag) = True
 
@@ -661,7 +661,7 @@ Namespace EFDREINF.Eventos.Modelo
 
                         .AdicionaDicionario(tag, tagKey, "vlrDespCusta", "vlrDespCusta")
                         .AdicionaDicionario(tag, tagKey, "vlrDespAdvogados", "vlrDespAdvogados")
-                        .AdicionaDicionario(tag, tagKey, "ideAdv", String.Empty, EnTipoColuna.Complemento)
+                        .AdicionaDicionario(tag, tagKey, "ideAdv", String.Empty, Comp.Utilitarios.Dicionario.EnumDicionario.EnTipoColuna.Lista)
 
                         .TagConcluida(tag) = True
 
@@ -692,7 +692,7 @@ Namespace EFDREINF.Eventos.Modelo
 
                     If Not Me.Dicionario.TagConcluida(tag) Then
 
-                        .AdicionaDicionario(tag, tagKey, "tpInscAdv", "tpInscAdv", EnTipoColuna.Enumerador)
+                        .AdicionaDicionario(tag, tagKey, "tpInscAdv", "tpInscAdv", Comp.Utilitarios.Dicionario.EnumDicionario.EnTipoColuna.Byte)
                         .AdicionaDicionario(tag, tagKey, "nrInscAdv", "nrInscAdv")
                         .AdicionaDicionario(tag, tagKey, "vlrAdv", "vlrAdv")
 
@@ -723,11 +723,11 @@ Namespace EFDREINF.Eventos.Modelo
 
                     If Not Me.Dicionario.TagConcluida(tag) Then
 
-                        .AdicionaDicionario(tag, tagKey, "indNIF", "indNIF", EnTipoColuna.Enumerador)
+                        .AdicionaDicionario(tag, tagKey, "indNIF", "indNIF", Comp.Utilitarios.Dicionario.EnumDicionario.EnTipoColuna.Byte)
                         .AdicionaDicionario(tag, tagKey, "nifBenef", "nifBenef")
                         .AdicionaDicionario(tag, tagKey, "relFontPg", "relFontPg")
                         .AdicionaDicionario(tag, tagKey, "frmTribut", "frmTribut")
-                        .AdicionaDicionario(tag, tagKey, "endExt", "endExt", EnTipoColuna.Agrupamento)
+                        .AdicionaDicionario(tag, tagKey, "endExt", "endExt", Comp.Utilitarios.Dicionario.EnumDicionario.EnTipoColuna.TipoComplexo)
 
                         .TagConcluida(tag) = True
 
@@ -823,8 +823,8 @@ Namespace EFDREINF.Eventos.Modelo
                 ' not one per note.
                 sb.AppendLine("SELECT" & vbTab & "tpInscEstab, ")
                 sb.AppendLine("        nrInscEstab ")
-                sb.AppendLine(String.Format("FROM {0} ", Eventos.Dicionario.DadosEvento.tabelaNotasFiscais))
-                sb.AppendLine(String.Format("WHERE nrInscEstab = '{0}'", TextoSql(Eventos.Dicionario.DadosEvento.nInscEstabelecimento)))
+                sb.AppendLine(String.Format("FROM {0} ", DadosEvento.tabelaNotasFiscais))
+                sb.AppendLine(String.Format("WHERE nrInscEstab = '{0}'", TextoSql(DadosEvento.nInscEstabelecimento)))
                 sb.AppendLine("GROUP BY tpInscEstab, nrInscEstab")
 
                 Dim sql As String = sb.ToString()
@@ -848,9 +848,9 @@ Namespace EFDREINF.Eventos.Modelo
                 sb.AppendLine(vbTab & "   CASE Beneficiario WHEN NULL THEN NomeBeneficiario ELSE NULL END AS nmBenef, ")
                 sb.AppendLine(vbTab & "   NULL AS isenImun, ")
                 sb.AppendLine(vbTab & "   NULL AS ideEvtAdic ")
-                sb.AppendLine(String.Format("FROM {0} ", Eventos.Dicionario.DadosEvento.tabelaNotasFiscais))
-                sb.AppendLine(String.Format("WHERE nrInscEstab = '{0}' ", TextoSql(Eventos.Dicionario.DadosEvento.nInscEstabelecimento)))
-                sb.AppendLine(String.Format("AND Beneficiario = '{0}' ", TextoSql(Eventos.Dicionario.DadosEvento.CnpjPrestadorTomador)))
+                sb.AppendLine(String.Format("FROM {0} ", DadosEvento.tabelaNotasFiscais))
+                sb.AppendLine(String.Format("WHERE nrInscEstab = '{0}' ", TextoSql(DadosEvento.nInscEstabelecimento)))
+                sb.AppendLine(String.Format("AND Beneficiario = '{0}' ", TextoSql(DadosEvento.CnpjPrestadorTomador)))
                 sb.AppendLine("GROUP BY Beneficiario,NomeBeneficiario ")
 
                 Dim sql As String = sb.ToString()
@@ -870,9 +870,9 @@ Namespace EFDREINF.Eventos.Modelo
 
                 sb.AppendLine("SELECT NatRend, ")
                 sb.AppendLine(vbTab & "   NULL AS observ ")
-                sb.AppendLine(String.Format("FROM {0} ", Eventos.Dicionario.DadosEvento.tabelaNotasFiscais))
-                sb.AppendLine(String.Format("WHERE nrInscEstab = '{0}' ", TextoSql(Eventos.Dicionario.DadosEvento.nInscEstabelecimento)))
-                sb.AppendLine(String.Format("AND Beneficiario = '{0}' ", TextoSql(Eventos.Dicionario.DadosEvento.CnpjPrestadorTomador)))
+                sb.AppendLine(String.Format("FROM {0} ", DadosEvento.tabelaNotasFiscais))
+                sb.AppendLine(String.Format("WHERE nrInscEstab = '{0}' ", TextoSql(DadosEvento.nInscEstabelecimento)))
+                sb.AppendLine(String.Format("AND Beneficiario = '{0}' ", TextoSql(DadosEvento.CnpjPrestadorTomador)))
                 sb.AppendLine("GROUP BY NatRend ")
 
                 Dim sql As String = sb.ToString()
@@ -918,9 +918,9 @@ Namespace EFDREINF.Eventos.Modelo
                 ' ConsultarRetencoes reads this letter to choose IS NULL or IS NOT NULL.
                 sb.AppendLine("            CASE WHEN valbaseagregado IS NULL THEN 'N' ELSE 'S' END AS Agregado, nrInscSCP, percSCP, ")
                 sb.AppendLine(vbTab & vbTab & vbTab & "NumDocTransf, BancoDebTransf, ContaDebTransf ")
-                sb.AppendLine(String.Format("        FROM {0} ", Eventos.Dicionario.DadosEvento.tabelaNotasFiscais))
-                sb.AppendLine(String.Format("        WHERE nrInscEstab = '{0}' ", TextoSql(Eventos.Dicionario.DadosEvento.nInscEstabelecimento)))
-                sb.AppendLine(String.Format("            AND Beneficiario = '{0}' ", TextoSql(Eventos.Dicionario.DadosEvento.CnpjPrestadorTomador)))
+                sb.AppendLine(String.Format("        FROM {0} ", DadosEvento.tabelaNotasFiscais))
+                sb.AppendLine(String.Format("        WHERE nrInscEstab = '{0}' ", TextoSql(DadosEvento.nInscEstabelecimento)))
+                sb.AppendLine(String.Format("            AND Beneficiario = '{0}' ", TextoSql(DadosEvento.CnpjPrestadorTomador)))
                 sb.AppendLine(String.Format("            AND NatRend = '{0}' ", TextoSql(natureza)))
                 ' The inner GROUP BY collapses repeated rows of the same note before summing. For
                 ' example, a note with TotalNota 1000 that appears on three rows counts 1000 once,
@@ -957,9 +957,9 @@ Namespace EFDREINF.Eventos.Modelo
                 sb.AppendLine("    SUM(ValBaseCSLL) AS vlrBaseCSLL, SUM(ValImpCSLL) AS vlrCSLL, ")
                 sb.AppendLine("    SUM(ValBaseCOFINS) AS vlrBaseCofins, SUM(ValImpCOFINS) AS vlrCofins, ")
                 sb.AppendLine("    SUM(ValBasePIS) AS vlrBasePP, SUM(ValImpPIS) AS vlrPP ")
-                sb.AppendLine(String.Format("FROM {0} ", Eventos.Dicionario.DadosEvento.tabelaNotasFiscais))
-                sb.AppendLine(String.Format("WHERE nrInscEstab = '{0}' ", TextoSql(Eventos.Dicionario.DadosEvento.nInscEstabelecimento)))
-                sb.AppendLine(String.Format("    AND Beneficiario = '{0}' ", TextoSql(Eventos.Dicionario.DadosEvento.CnpjPrestadorTomador)))
+                sb.AppendLine(String.Format("FROM {0} ", DadosEvento.tabelaNotasFiscais))
+                sb.AppendLine(String.Format("WHERE nrInscEstab = '{0}' ", TextoSql(DadosEvento.nInscEstabelecimento)))
+                sb.AppendLine(String.Format("    AND Beneficiario = '{0}' ", TextoSql(DadosEvento.CnpjPrestadorTomador)))
                 ' Field 3 is compared against ISNULL(nrInscSCP, ''), so an empty field selects
                 ' rows with no SCP. This mirrors how chave was built.
                 sb.AppendLine(String.Format("    AND ISNULL(nrInscSCP, '') = '{0}'", TextoSql(chave.Split("|"c)(3))))

@@ -195,10 +195,10 @@ Partial Public Class InfoServPrest
             ' DefineMetodoConsulta sits outside the guard, so the query is bound again on every
             ' run to this instance and the current RegistroEvento.
             If Dicionario.TagConcluida(tagName) = False Then
-                Dicionario.AdicionaDicionario(tagName, structName, "ideEvento", "", Utilitarios.Dicionario.EnumDicionario.EnTipoColuna.TipoColunaEstrutura, False, Nothing, "", 0)
-                Dicionario.AdicionaDicionario(tagName, structName, "ideContri", "", Utilitarios.Dicionario.EnumDicionario.EnTipoColuna.TipoColunaEstrutura, False, Nothing, "", 0)
-                Dicionario.AdicionaDicionario(tagName, structName, "infoServPrest", "", Utilitarios.Dicionario.EnumDicionario.EnTipoColuna.TipoColunaEstrutura, False, Nothing, "", 0)
-                Dicionario.AdicionaDicionario(tagName, structName, "id", "id", Utilitarios.Dicionario.EnumDicionario.EnTipoColuna.TipoColunaCampo, False, Nothing, "", 0)
+                Dicionario.AdicionaDicionario(tagName, structName, "ideEvento", "", Comp.Utilitarios.Dicionario.EnumDicionario.EnTipoColuna.TipoComplexo, False, Nothing, "", 0)
+                Dicionario.AdicionaDicionario(tagName, structName, "ideContri", "", Comp.Utilitarios.Dicionario.EnumDicionario.EnTipoColuna.TipoComplexo, False, Nothing, "", 0)
+                Dicionario.AdicionaDicionario(tagName, structName, "infoServPrest", "", Comp.Utilitarios.Dicionario.EnumDicionario.EnTipoColuna.TipoComplexo, False, Nothing, "", 0)
+                Dicionario.AdicionaDicionario(tagName, structName, "id", "id", Comp.Utilitarios.Dicionario.EnumDicionario.EnTipoColuna.Texto, False, Nothing, "", 0)
                 Dicionario.TagConcluida(tagName) = True
 
             End If
@@ -238,7 +238,7 @@ Partial Public Class InfoServPrest
             ' Same guard as for "Evento", here checked by tag and structure name. The query
             ' binding below runs on every call.
             If Dicionario.TagConcluida(tagName, structName) = False Then
-                Dicionario.AdicionaDicionario(tagName, structName, "ideEstabPrest", "", Utilitarios.Dicionario.EnumDicionario.EnTipoColuna.TipoColunaEstrutura, False, Nothing, "", 0)
+                Dicionario.AdicionaDicionario(tagName, structName, "ideEstabPrest", "", Comp.Utilitarios.Dicionario.EnumDicionario.EnTipoColuna.TipoComplexo, False, Nothing, "", 0)
                 Dicionario.TagConcluida(tagName) = True
 
             End If
@@ -269,9 +269,9 @@ Partial Public Class InfoServPrest
             tagName = "ideEstabPrest"
             structName = "ReinfEvtServPrestInfoServPrestIdeEstabPrest"
             If Dicionario.TagConcluida(tagName, structName) = False Then
-                Dicionario.AdicionaDicionario(tagName, structName, "ideTomador", "", Utilitarios.Dicionario.EnumDicionario.EnTipoColuna.TipoColunaEstrutura, False, Nothing, "", 0)
-                Dicionario.AdicionaDicionario(tagName, structName, "tpInscEstabPrest", "tpInscEstabPrest", Utilitarios.Dicionario.EnumDicionario.EnTipoColuna.TipoColunaConsulta, False, Nothing, "", 0)
-                Dicionario.AdicionaDicionario(tagName, structName, "nrInscEstabPrest", "nrInscEstabPrest", Utilitarios.Dicionario.EnumDicionario.EnTipoColuna.TipoColunaCampo, False, Nothing, "", 0)
+                Dicionario.AdicionaDicionario(tagName, structName, "ideTomador", "", Comp.Utilitarios.Dicionario.EnumDicionario.EnTipoColuna.TipoComplexo, False, Nothing, "", 0)
+                Dicionario.AdicionaDicionario(tagName, structName, "tpInscEstabPrest", "tpInscEstabPrest", Comp.Utilitarios.Dicionario.EnumDicionario.EnTipoColuna.Byte, False, Nothing, "", 0)
+                Dicionario.AdicionaDicionario(tagName, structName, "nrInscEstabPrest", "nrInscEstabPrest", Comp.Utilitarios.Dicionario.EnumDicionario.EnTipoColuna.Texto, False, Nothing, "", 0)
 
                 d.AdicionaFormatoItemTag(tagName, structName, "nrInscEstabPrest", Nothing, GetType(ReinfUtil), "FormatarCNPJPadraoREINF", Nothing, 0)
 
@@ -316,18 +316,18 @@ Partial Public Class InfoServPrest
                 If Dicionario.TagConcluida(tagName, structName) = False Then
                     ' tpInscTomador and indObra are mapped as enumerations. The value columns are
                     ' mapped as plain fields.
-                    Dicionario.AdicionaDicionario(tagName, structName, "tpInscTomador", "tpInscTomador", Utilitarios.Dicionario.EnumDicionario.EnTipoColuna.TipoColunaEnumerador, False, Nothing, "", 0)
-                    Dicionario.AdicionaDicionario(tagName, structName, "nrInscTomador", "nrInscTomador", Utilitarios.Dicionario.EnumDicionario.EnTipoColuna.TipoColunaCampo, False, Nothing, "", 0)
-                    Dicionario.AdicionaDicionario(tagName, structName, "indObra", "indObra", Utilitarios.Dicionario.EnumDicionario.EnTipoColuna.TipoColunaEnumerador, False, Nothing, "", 0)
-                    Dicionario.AdicionaDicionario(tagName, structName, "vlrTotalBruto", "vlrTotalBruto", Utilitarios.Dicionario.EnumDicionario.EnTipoColuna.TipoColunaCampo, False, Nothing, "", 0)
-                    Dicionario.AdicionaDicionario(tagName, structName, "vlrTotalBaseRet", "vlrTotalBaseRet", Utilitarios.Dicionario.EnumDicionario.EnTipoColuna.TipoColunaCampo, False, Nothing, "", 0)
-                    Dicionario.AdicionaDicionario(tagName, structName, "vlrTotalRetPrinc", "vlrTotalRetPrinc", Utilitarios.Dicionario.EnumDicionario.EnTipoColuna.TipoColunaCampo, False, Nothing, "", 0)
-                    Dicionario.AdicionaDicionario(tagName, structName, "vlrTotalRetAdic", "vlrTotalRetAdic", Utilitarios.Dicionario.EnumDicionario.EnTipoColuna.TipoColunaCampo, False, Nothing, "", 0)
-                    Dicionario.AdicionaDicionario(tagName, structName, "vlrTotalNRetPrinc", "vlrTotalNRetPrinc", Utilitarios.Dicionario.EnumDicionario.EnTipoColuna.TipoColunaCampo, False, Nothing, "", 0)
-                    Dicionario.AdicionaDicionario(tagName, structName, "vlrTotalNRetAdic", "vlrTotalNRetAdic", Utilitarios.Dicionario.EnumDicionario.EnTipoColuna.TipoColunaCampo, False, Nothing, "", 0)
-                    Dicionario.AdicionaDicionario(tagName, structName, "nfs", "", Utilitarios.Dicionario.EnumDicionario.EnTipoColuna.TipoColunaLista, False, Nothing, "", 0)
-                    Dicionario.AdicionaDicionario(tagName, structName, "infoProcRetPr", "", Utilitarios.Dicionario.EnumDicionario.EnTipoColuna.TipoColunaLista, False, Nothing, "", 0)
-                    Dicionario.AdicionaDicionario(tagName, structName, "infoProcRetAd", "", Utilitarios.Dicionario.EnumDicionario.EnTipoColuna.TipoColunaLista, False, Nothing, "", 0)
+                    Dicionario.AdicionaDicionario(tagName, structName, "tpInscTomador", "tpInscTomador", Comp.Utilitarios.Dicionario.EnumDicionario.EnTipoColuna.UInt32, False, Nothing, "", 0)
+                    Dicionario.AdicionaDicionario(tagName, structName, "nrInscTomador", "nrInscTomador", Comp.Utilitarios.Dicionario.EnumDicionario.EnTipoColuna.Texto, False, Nothing, "", 0)
+                    Dicionario.AdicionaDicionario(tagName, structName, "indObra", "indObra", Comp.Utilitarios.Dicionario.EnumDicionario.EnTipoColuna.UInt32, False, Nothing, "", 0)
+                    Dicionario.AdicionaDicionario(tagName, structName, "vlrTotalBruto", "vlrTotalBruto", Comp.Utilitarios.Dicionario.EnumDicionario.EnTipoColuna.Texto, False, Nothing, "", 0)
+                    Dicionario.AdicionaDicionario(tagName, structName, "vlrTotalBaseRet", "vlrTotalBaseRet", Comp.Utilitarios.Dicionario.EnumDicionario.EnTipoColuna.Texto, False, Nothing, "", 0)
+                    Dicionario.AdicionaDicionario(tagName, structName, "vlrTotalRetPrinc", "vlrTotalRetPrinc", Comp.Utilitarios.Dicionario.EnumDicionario.EnTipoColuna.Texto, False, Nothing, "", 0)
+                    Dicionario.AdicionaDicionario(tagName, structName, "vlrTotalRetAdic", "vlrTotalRetAdic", Comp.Utilitarios.Dicionario.EnumDicionario.EnTipoColuna.Texto, False, Nothing, "", 0)
+                    Dicionario.AdicionaDicionario(tagName, structName, "vlrTotalNRetPrinc", "vlrTotalNRetPrinc", Comp.Utilitarios.Dicionario.EnumDicionario.EnTipoColuna.Texto, False, Nothing, "", 0)
+                    Dicionario.AdicionaDicionario(tagName, structName, "vlrTotalNRetAdic", "vlrTotalNRetAdic", Comp.Utilitarios.Dicionario.EnumDicionario.EnTipoColuna.Texto, False, Nothing, "", 0)
+                    Dicionario.AdicionaDicionario(tagName, structName, "nfs", "", Comp.Utilitarios.Dicionario.EnumDicionario.EnTipoColuna.Lista, False, Nothing, "", 0)
+                    Dicionario.AdicionaDicionario(tagName, structName, "infoProcRetPr", "", Comp.Utilitarios.Dicionario.EnumDicionario.EnTipoColuna.Lista, False, Nothing, "", 0)
+                    Dicionario.AdicionaDicionario(tagName, structName, "infoProcRetAd", "", Comp.Utilitarios.Dicionario.EnumDicionario.EnTipoColuna.Lista, False, Nothing, "", 0)
 
 
                     ' The tomador's registration number is formatted with the same CNPJ routine as
@@ -378,12 +378,12 @@ Partial Public Class InfoServPrest
             tagName = "nfs"
             structName = "ReinfEvtServPrestInfoServPrestIdeEstabPrestIdeTomadorNfs"
             If Dicionario.TagConcluida(tagName, structName) = False Then
-                Dicionario.AdicionaDicionario(tagName, structName, "serie", "serie", Utilitarios.Dicionario.EnumDicionario.EnTipoColuna.TipoColunaCampo, False, Nothing, "", 0)
-                Dicionario.AdicionaDicionario(tagName, structName, "numDocto", "numDocto", Utilitarios.Dicionario.EnumDicionario.EnTipoColuna.TipoColunaCampo, False, Nothing, "", 0)
-                Dicionario.AdicionaDicionario(tagName, structName, "dtEmissaoNF", "dtEmissaoNF", Utilitarios.Dicionario.EnumDicionario.EnTipoColuna.TipoColunaData, False, Nothing, "", 0)
-                Dicionario.AdicionaDicionario(tagName, structName, "vlrBruto", "vlrBruto", Utilitarios.Dicionario.EnumDicionario.EnTipoColuna.TipoColunaCampo, False, Nothing, "", 0)
-                Dicionario.AdicionaDicionario(tagName, structName, "obs", "obs", Utilitarios.Dicionario.EnumDicionario.EnTipoColuna.TipoColunaCampo, False, Nothing, "", 0)
-                Dicionario.AdicionaDicionario(tagName, structName, "infoTpServ", "", Utilitarios.Dicionario.EnumDicionario.EnTipoColuna.TipoColunaLista, False, Nothing, "", 0)
+                Dicionario.AdicionaDicionario(tagName, structName, "serie", "serie", Comp.Utilitarios.Dicionario.EnumDicionario.EnTipoColuna.Texto, False, Nothing, "", 0)
+                Dicionario.AdicionaDicionario(tagName, structName, "numDocto", "numDocto", Comp.Utilitarios.Dicionario.EnumDicionario.EnTipoColuna.Texto, False, Nothing, "", 0)
+                Dicionario.AdicionaDicionario(tagName, structName, "dtEmissaoNF", "dtEmissaoNF", Comp.Utilitarios.Dicionario.EnumDicionario.EnTipoColuna.Data, False, Nothing, "", 0)
+                Dicionario.AdicionaDicionario(tagName, structName, "vlrBruto", "vlrBruto", Comp.Utilitarios.Dicionario.EnumDicionario.EnTipoColuna.Texto, False, Nothing, "", 0)
+                Dicionario.AdicionaDicionario(tagName, structName, "obs", "obs", Comp.Utilitarios.Dicionario.EnumDicionario.EnTipoColuna.Texto, False, Nothing, "", 0)
+                Dicionario.AdicionaDicionario(tagName, structName, "infoTpServ", "", Comp.Utilitarios.Dicionario.EnumDicionario.EnTipoColuna.Lista, False, Nothing, "", 0)
 
                 Dicionario.TagConcluida(tagName) = True
             End If
@@ -419,16 +419,16 @@ Partial Public Class InfoServPrest
             tagName = "infoTpServ"
             structName = "ReinfEvtServPrestInfoServPrestIdeEstabPrestIdeTomadorNfsInfoTpServ"
             If Dicionario.TagConcluida(tagName, structName) = False Then
-                Dicionario.AdicionaDicionario(tagName, structName, "tpServico", "tpServico", Utilitarios.Dicionario.EnumDicionario.EnTipoColuna.TipoColunaCampo, False, Nothing, "", 0)
-                Dicionario.AdicionaDicionario(tagName, structName, "vlrBaseRet", "vlrBaseRet", Utilitarios.Dicionario.EnumDicionario.EnTipoColuna.TipoColunaCampo, False, Nothing, "", 0)
-                Dicionario.AdicionaDicionario(tagName, structName, "vlrRetencao", "vlrRetencao", Utilitarios.Dicionario.EnumDicionario.EnTipoColuna.TipoColunaCampo, False, Nothing, "", 0)
-                Dicionario.AdicionaDicionario(tagName, structName, "vlrRetSub", "vlrRetSub", Utilitarios.Dicionario.EnumDicionario.EnTipoColuna.TipoColunaCampo, False, Nothing, "", 0)
-                Dicionario.AdicionaDicionario(tagName, structName, "vlrNRetPrinc", "vlrNRetPrinc", Utilitarios.Dicionario.EnumDicionario.EnTipoColuna.TipoColunaCampo, False, Nothing, "", 0)
-                Dicionario.AdicionaDicionario(tagName, structName, "vlrServicos15", "vlrServicos15", Utilitarios.Dicionario.EnumDicionario.EnTipoColuna.TipoColunaCampo, False, Nothing, "", 0)
-                Dicionario.AdicionaDicionario(tagName, structName, "vlrServicos20", "vlrServicos20", Utilitarios.Dicionario.EnumDicionario.EnTipoColuna.TipoColunaCampo, False, Nothing, "", 0)
-                Dicionario.AdicionaDicionario(tagName, structName, "vlrServicos25", "vlrServicos25", Utilitarios.Dicionario.EnumDicionario.EnTipoColuna.TipoColunaCampo, False, Nothing, "", 0)
-                Dicionario.AdicionaDicionario(tagName, structName, "vlrAdicional", "vlrAdicional", Utilitarios.Dicionario.EnumDicionario.EnTipoColuna.TipoColunaCampo, False, Nothing, "", 0)
-                Dicionario.AdicionaDicionario(tagName, structName, "vlrNRetAdic", "vlrNRetAdic", Utilitarios.Dicionario.EnumDicionario.EnTipoColuna.TipoColunaCampo, False, Nothing, "", 0)
+                Dicionario.AdicionaDicionario(tagName, structName, "tpServico", "tpServico", Comp.Utilitarios.Dicionario.EnumDicionario.EnTipoColuna.Texto, False, Nothing, "", 0)
+                Dicionario.AdicionaDicionario(tagName, structName, "vlrBaseRet", "vlrBaseRet", Comp.Utilitarios.Dicionario.EnumDicionario.EnTipoColuna.Texto, False, Nothing, "", 0)
+                Dicionario.AdicionaDicionario(tagName, structName, "vlrRetencao", "vlrRetencao", Comp.Utilitarios.Dicionario.EnumDicionario.EnTipoColuna.Texto, False, Nothing, "", 0)
+                Dicionario.AdicionaDicionario(tagName, structName, "vlrRetSub", "vlrRetSub", Comp.Utilitarios.Dicionario.EnumDicionario.EnTipoColuna.Texto, False, Nothing, "", 0)
+                Dicionario.AdicionaDicionario(tagName, structName, "vlrNRetPrinc", "vlrNRetPrinc", Comp.Utilitarios.Dicionario.EnumDicionario.EnTipoColuna.Texto, False, Nothing, "", 0)
+                Dicionario.AdicionaDicionario(tagName, structName, "vlrServicos15", "vlrServicos15", Comp.Utilitarios.Dicionario.EnumDicionario.EnTipoColuna.Texto, False, Nothing, "", 0)
+                Dicionario.AdicionaDicionario(tagName, structName, "vlrServicos20", "vlrServicos20", Comp.Utilitarios.Dicionario.EnumDicionario.EnTipoColuna.Texto, False, Nothing, "", 0)
+                Dicionario.AdicionaDicionario(tagName, structName, "vlrServicos25", "vlrServicos25", Comp.Utilitarios.Dicionario.EnumDicionario.EnTipoColuna.Texto, False, Nothing, "", 0)
+                Dicionario.AdicionaDicionario(tagName, structName, "vlrAdicional", "vlrAdicional", Comp.Utilitarios.Dicionario.EnumDicionario.EnTipoColuna.Texto, False, Nothing, "", 0)
+                Dicionario.AdicionaDicionario(tagName, structName, "vlrNRetAdic", "vlrNRetAdic", Comp.Utilitarios.Dicionario.EnumDicionario.EnTipoColuna.Texto, False, Nothing, "", 0)
 
                 Dicionario.TagConcluida(tagName) = True
             End If
@@ -466,11 +466,11 @@ Partial Public Class InfoServPrest
             tagName = "infoProcRetPr"
             structName = "ReinfEvtServPrestInfoServPrestIdeEstabPrestIdeTomadorInfoProcRetPr"
             If Dicionario.TagConcluida(tagName, structName) = False Then
-                Dicionario.AdicionaDicionario(tagName, structName, "tpProcRetPrinc", "tpProcRetPrinc", Utilitarios.Dicionario.EnumDicionario.EnTipoColuna.TipoColunaEnumerador, False, Nothing, "", 0)
-                Dicionario.AdicionaDicionario(tagName, structName, "nrProcRetPrinc", "nrProcRetPrinc", Utilitarios.Dicionario.EnumDicionario.EnTipoColuna.TipoColunaCampo, False, Nothing, "", 0)
+                Dicionario.AdicionaDicionario(tagName, structName, "tpProcRetPrinc", "tpProcRetPrinc", Comp.Utilitarios.Dicionario.EnumDicionario.EnTipoColuna.UInt32, False, Nothing, "", 0)
+                Dicionario.AdicionaDicionario(tagName, structName, "nrProcRetPrinc", "nrProcRetPrinc", Comp.Utilitarios.Dicionario.EnumDicionario.EnTipoColuna.Texto, False, Nothing, "", 0)
                 ' codSuspPrinc is mapped as optional, unlike the other process fields.
-                Dicionario.AdicionaDicionario(tagName, structName, "codSuspPrinc", "codSuspPrinc", Utilitarios.Dicionario.EnumDicionario.EnTipoColuna.TipoColunaOpcional, False, Nothing, "", 0)
-                Dicionario.AdicionaDicionario(tagName, structName, "valorPrinc", "valorPrinc", Utilitarios.Dicionario.EnumDicionario.EnTipoColuna.TipoColunaCampo, False, Nothing, "", 0)
+                Dicionario.AdicionaDicionario(tagName, structName, "codSuspPrinc", "codSuspPrinc", Comp.Utilitarios.Dicionario.EnumDicionario.EnTipoColuna.ULong, False, Nothing, "", 0)
+                Dicionario.AdicionaDicionario(tagName, structName, "valorPrinc", "valorPrinc", Comp.Utilitarios.Dicionario.EnumDicionario.EnTipoColuna.Texto, False, Nothing, "", 0)
                 Dicionario.TagConcluida(tagName) = True
             End If
 
@@ -497,11 +497,11 @@ Partial Public Class InfoServPrest
             tagName = "infoProcRetAd"
             structName = "ReinfEvtServPrestInfoServPrestIdeEstabPrestIdeTomadorInfoProcRetAd"
             If Dicionario.TagConcluida(tagName, structName) = False Then
-                Dicionario.AdicionaDicionario(tagName, structName, "tpProcRetAdic", "tpProcRetAdic", Utilitarios.Dicionario.EnumDicionario.EnTipoColuna.TipoColunaEnumerador, False, Nothing, "", 0)
-                Dicionario.AdicionaDicionario(tagName, structName, "nrProcRetAdic", "nrProcRetAdic", Utilitarios.Dicionario.EnumDicionario.EnTipoColuna.TipoColunaCampo, False, Nothing, "", 0)
+                Dicionario.AdicionaDicionario(tagName, structName, "tpProcRetAdic", "tpProcRetAdic", Comp.Utilitarios.Dicionario.EnumDicionario.EnTipoColuna.UInt32, False, Nothing, "", 0)
+                Dicionario.AdicionaDicionario(tagName, structName, "nrProcRetAdic", "nrProcRetAdic", Comp.Utilitarios.Dicionario.EnumDicionario.EnTipoColuna.Texto, False, Nothing, "", 0)
                 ' codSuspAdic is mapped as optional, in the same way as codSuspPrinc.
-                Dicionario.AdicionaDicionario(tagName, structName, "codSuspAdic", "codSuspAdic", Utilitarios.Dicionario.EnumDicionario.EnTipoColuna.TipoColunaOpcional, False, Nothing, "", 0)
-                Dicionario.AdicionaDicionario(tagName, structName, "valorAdic", "valorAdic", Utilitarios.Dicionario.EnumDicionario.EnTipoColuna.TipoColunaCampo, False, Nothing, "", 0)
+                Dicionario.AdicionaDicionario(tagName, structName, "codSuspAdic", "codSuspAdic", Comp.Utilitarios.Dicionario.EnumDicionario.EnTipoColuna.ULong, False, Nothing, "", 0)
+                Dicionario.AdicionaDicionario(tagName, structName, "valorAdic", "valorAdic", Comp.Utilitarios.Dicionario.EnumDicionario.EnTipoColuna.Texto, False, Nothing, "", 0)
                 Dicionario.TagConcluida(tagName) = True
 
 

@@ -100,10 +100,10 @@ Namespace EFDREINF.Eventos.Modelo
                     ' binding below sits outside the guard, so every call rebinds it to the
                     ' current event.
                     If Not .TagConcluida(tag, item) Then
-                        .AdicionaDicionario(tag, item, "ideEvento", String.Empty, Comp.Utilitarios.Dicionario.EnumDicionario.EnTipoColuna.Tag, False, Nothing, "", 0)
-                        .AdicionaDicionario(tag, item, "ideContri", String.Empty, Comp.Utilitarios.Dicionario.EnumDicionario.EnTipoColuna.Tag, False, Nothing, "", 0)
-                        .AdicionaDicionario(tag, item, "infoLig", String.Empty, Comp.Utilitarios.Dicionario.EnumDicionario.EnTipoColuna.Tag, False, Nothing, "", 0)
-                        .AdicionaDicionario(tag, item, "id", "id", Comp.Utilitarios.Dicionario.EnumDicionario.EnTipoColuna.campoTabela, False, Nothing, "", 0)
+                        .AdicionaDicionario(tag, item, "ideEvento", String.Empty, Comp.Utilitarios.Dicionario.EnumDicionario.EnTipoColuna.TipoComplexo, False, Nothing, "", 0)
+                        .AdicionaDicionario(tag, item, "ideContri", String.Empty, Comp.Utilitarios.Dicionario.EnumDicionario.EnTipoColuna.TipoComplexo, False, Nothing, "", 0)
+                        .AdicionaDicionario(tag, item, "infoLig", String.Empty, Comp.Utilitarios.Dicionario.EnumDicionario.EnTipoColuna.TipoComplexo, False, Nothing, "", 0)
+                        .AdicionaDicionario(tag, item, "id", "id", Comp.Utilitarios.Dicionario.EnumDicionario.EnTipoColuna.Texto, False, Nothing, "", 0)
                         .TagConcluida(tag, item) = True
                     End If
                     ' The query is bound to the IdRegistro of the event set in
@@ -130,7 +130,7 @@ Namespace EFDREINF.Eventos.Modelo
                         ' add no detail under infoLig.
                         Select Case EventoReinf.AcaoEvento_evtr
                             Case 1 'INCLUSAO
-                                .AdicionaDicionario(tag, item, "Item", String.Empty, Comp.Utilitarios.Dicionario.EnumDicionario.EnTipoColuna.listaXML, False, GetType(ReinfEvtTabLigInfoLigInclusao), "inclusao", 0)
+                                .AdicionaDicionario(tag, item, "Item", String.Empty, Comp.Utilitarios.Dicionario.EnumDicionario.EnTipoColuna.Choice, False, GetType(ReinfEvtTabLigInfoLigInclusao), "inclusao", 0)
                                 TagInclusao()
                             Case 3 'EXCLUSAO
                                 'NAO TEM O QUE DETALHAR NA EXCLUSAO
@@ -156,7 +156,7 @@ Namespace EFDREINF.Eventos.Modelo
                     tag = "inclusao"
                     item = "ReinfEvtTabLigInfoLigInclusao"
                     If Not .TagConcluida(tag, item) Then
-                        .AdicionaDicionario(tag, item, "ideEntLig", String.Empty, Comp.Utilitarios.Dicionario.EnumDicionario.EnTipoColuna.Tag, False, Nothing, "", 0)
+                        .AdicionaDicionario(tag, item, "ideEntLig", String.Empty, Comp.Utilitarios.Dicionario.EnumDicionario.EnTipoColuna.TipoComplexo, False, Nothing, "", 0)
 
                         .TagConcluida(tag, item) = True
                     End If
@@ -185,10 +185,10 @@ Namespace EFDREINF.Eventos.Modelo
                 End Select
                 With Me.Dicionario
                     If Not .TagConcluida(tag, item) Then
-                        .AdicionaDicionario(tag, item, "tpEntLig", "tpEntLig", Comp.Utilitarios.Dicionario.EnumDicionario.EnTipoColuna.campoTabelaEnum, False, Nothing, "", 0)
-                        .AdicionaDicionario(tag, item, "cnpjLig", "cnpjLig", Comp.Utilitarios.Dicionario.EnumDicionario.EnTipoColuna.campoTabela, False, Nothing, "", 0)
-                        .AdicionaDicionario(tag, item, "iniValid", "iniValid", Comp.Utilitarios.Dicionario.EnumDicionario.EnTipoColuna.campoTabela, False, Nothing, "", 0)
-                        .AdicionaDicionario(tag, item, "fimValid", "fimValid", Comp.Utilitarios.Dicionario.EnumDicionario.EnTipoColuna.campoTabela, False, Nothing, "", 0)
+                        .AdicionaDicionario(tag, item, "tpEntLig", "tpEntLig", Comp.Utilitarios.Dicionario.EnumDicionario.EnTipoColuna.UInt32, False, Nothing, "", 0)
+                        .AdicionaDicionario(tag, item, "cnpjLig", "cnpjLig", Comp.Utilitarios.Dicionario.EnumDicionario.EnTipoColuna.Texto, False, Nothing, "", 0)
+                        .AdicionaDicionario(tag, item, "iniValid", "iniValid", Comp.Utilitarios.Dicionario.EnumDicionario.EnTipoColuna.Texto, False, Nothing, "", 0)
+                        .AdicionaDicionario(tag, item, "fimValid", "fimValid", Comp.Utilitarios.Dicionario.EnumDicionario.EnTipoColuna.Texto, False, Nothing, "", 0)
                         ' Both validity dates reach the query as text and are reformatted by
                         ' FormataDataPadraoREINF before output.
                         .AdicionaFormatoItemTag(tag, item, "iniValid", Nothing, GetType(Utils.ReinfUtil), "FormataDataPadraoREINF", Nothing, 0)

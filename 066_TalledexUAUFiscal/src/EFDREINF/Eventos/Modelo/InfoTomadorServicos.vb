@@ -161,10 +161,10 @@ Public Class InfoTomadorServicos
                 ' DefineMetodoConsulta below runs on every call, so the query is re-bound to the
                 ' current IdRegistro_evtr each time.
                 If Not .TagConcluida(tag, tagChave) Then
-                    .AdicionaDicionario(tag, tagChave, "ideEvento", String.Empty, Utilitarios.Dicionario.EnumDicionario.EnTipoColuna.Objeto)
-                    .AdicionaDicionario(tag, tagChave, "ideContri", String.Empty, Utilitarios.Dicionario.EnumDicionario.EnTipoColuna.Objeto)
+                    .AdicionaDicionario(tag, tagChave, "ideEvento", String.Empty, Comp.Utilitarios.Dicionario.EnumDicionario.EnTipoColuna.Objeto)
+                    .AdicionaDicionario(tag, tagChave, "ideContri", String.Empty, Comp.Utilitarios.Dicionario.EnumDicionario.EnTipoColuna.Objeto)
 
-                    .AdicionaDicionario(tag, tagChave, "infoServTom", String.Empty, Utilitarios.Dicionario.EnumDicionario.EnTipoColuna.Objeto)
+                    .AdicionaDicionario(tag, tagChave, "infoServTom", String.Empty, Comp.Utilitarios.Dicionario.EnumDicionario.EnTipoColuna.Objeto)
 
                     .AdicionaDicionario(tag, tagChave, "id", "id")
 
@@ -201,7 +201,7 @@ Public Class InfoTomadorServicos
 
             With Me.Dicionario
                 If Not .TagConcluida(tag, tagChave) Then
-                    .AdicionaDicionario(tag, tagChave, "ideEstabObra", String.Empty, Utilitarios.Dicionario.EnumDicionario.EnTipoColuna.Objeto)
+                    .AdicionaDicionario(tag, tagChave, "ideEstabObra", String.Empty, Comp.Utilitarios.Dicionario.EnumDicionario.EnTipoColuna.Objeto)
 
                     .TagConcluida(tag, tagChave) = True
                 End If
@@ -227,11 +227,11 @@ Public Class InfoTomadorServicos
 
             With Me.Dicionario
                 If Not .TagConcluida(tag, tagChave) Then
-                    .AdicionaDicionario(tag, tagChave, "tpInscEstab", "tpInscEstab", Utilitarios.Dicionario.EnumDicionario.EnTipoColuna.Texto)
+                    .AdicionaDicionario(tag, tagChave, "tpInscEstab", "tpInscEstab", Comp.Utilitarios.Dicionario.EnumDicionario.EnTipoColuna.Texto)
                     .AdicionaDicionario(tag, tagChave, "nrInscEstab", "nrInscEstab")
-                    .AdicionaDicionario(tag, tagChave, "indObra", "indObra", Utilitarios.Dicionario.EnumDicionario.EnTipoColuna.Texto)
+                    .AdicionaDicionario(tag, tagChave, "indObra", "indObra", Comp.Utilitarios.Dicionario.EnumDicionario.EnTipoColuna.Texto)
 
-                    .AdicionaDicionario(tag, tagChave, "idePrestServ", String.Empty, Utilitarios.Dicionario.EnumDicionario.EnTipoColuna.Objeto)
+                    .AdicionaDicionario(tag, tagChave, "idePrestServ", String.Empty, Comp.Utilitarios.Dicionario.EnumDicionario.EnTipoColuna.Objeto)
 
                     'Adiciona Formato Itens
                     .AdicionaFormatoItemTag(tag, tagChave, "nrInscEstab", Nothing, GetType(ReinfUtil), "FormatarCNPJPadraoREINF")
@@ -269,12 +269,12 @@ Public Class InfoTomadorServicos
                     .AdicionaDicionario(tag, tagChave, "vlrTotalRetAdic", "vlrTotalRetAdic")
                     .AdicionaDicionario(tag, tagChave, "vlrTotalNRetPrinc", "vlrTotalNRetPrinc")
                     .AdicionaDicionario(tag, tagChave, "vlrTotalNRetAdic", "vlrTotalNRetAdic")
-                    .AdicionaDicionario(tag, tagChave, "indCPRB", "indCPRB", Utilitarios.Dicionario.EnumDicionario.EnTipoColuna.Texto)
+                    .AdicionaDicionario(tag, tagChave, "indCPRB", "indCPRB", Comp.Utilitarios.Dicionario.EnumDicionario.EnTipoColuna.Texto)
 
-                    .AdicionaDicionario(tag, tagChave, "nfs", String.Empty, Utilitarios.Dicionario.EnumDicionario.EnTipoColuna.Lista)
+                    .AdicionaDicionario(tag, tagChave, "nfs", String.Empty, Comp.Utilitarios.Dicionario.EnumDicionario.EnTipoColuna.Lista)
 
-                    .AdicionaDicionario(tag, tagChave, "infoProcRetPr", String.Empty, Utilitarios.Dicionario.EnumDicionario.EnTipoColuna.Lista)
-                    .AdicionaDicionario(tag, tagChave, "infoProcRetAd", String.Empty, Utilitarios.Dicionario.EnumDicionario.EnTipoColuna.Lista)
+                    .AdicionaDicionario(tag, tagChave, "infoProcRetPr", String.Empty, Comp.Utilitarios.Dicionario.EnumDicionario.EnTipoColuna.Lista)
+                    .AdicionaDicionario(tag, tagChave, "infoProcRetAd", String.Empty, Comp.Utilitarios.Dicionario.EnumDicionario.EnTipoColuna.Lista)
 
                     'Adiciona Formato Itens
                     .AdicionaFormatoItemTag(tag, tagChave, "cnpjPrestador", Nothing, GetType(ReinfUtil), "FormatarCNPJPadraoREINF")
@@ -318,12 +318,12 @@ Public Class InfoTomadorServicos
                 If Not .TagConcluida(tag, tagChave) Then
                     .AdicionaDicionario(tag, tagChave, "serie", "serie")
                     .AdicionaDicionario(tag, tagChave, "numDocto", "numDocto")
-                    .AdicionaDicionario(tag, tagChave, "dtEmissaoNF", "dtEmissaoNF", Utilitarios.Dicionario.EnumDicionario.EnTipoColuna.Data)
+                    .AdicionaDicionario(tag, tagChave, "dtEmissaoNF", "dtEmissaoNF", Comp.Utilitarios.Dicionario.EnumDicionario.EnTipoColuna.Data)
 
                     .AdicionaDicionario(tag, tagChave, "vlrBruto", "vlrBruto")
                     .AdicionaDicionario(tag, tagChave, "obs", "obs")
 
-                    .AdicionaDicionario(tag, tagChave, "infoTpServ", String.Empty, Utilitarios.Dicionario.EnumDicionario.EnTipoColuna.Lista)
+                    .AdicionaDicionario(tag, tagChave, "infoTpServ", String.Empty, Comp.Utilitarios.Dicionario.EnumDicionario.EnTipoColuna.Lista)
 
                     .TagConcluida(tag, tagChave) = True
                 End If
@@ -400,9 +400,9 @@ Public Class InfoTomadorServicos
             With Me.Dicionario
                 If Not .TagConcluida(tag, tagChave) Then
 
-                    .AdicionaDicionario(tag, tagChave, "tpProcRetPrinc", "tpProcRetPrinc", Utilitarios.Dicionario.EnumDicionario.EnTipoColuna.Texto)
+                    .AdicionaDicionario(tag, tagChave, "tpProcRetPrinc", "tpProcRetPrinc", Comp.Utilitarios.Dicionario.EnumDicionario.EnTipoColuna.Texto)
                     .AdicionaDicionario(tag, tagChave, "nrProcRetPrinc", "nrProcRetPrinc")
-                    .AdicionaDicionario(tag, tagChave, "codSuspPrinc", "codSuspPrinc", Utilitarios.Dicionario.EnumDicionario.EnTipoColuna.Numero)
+                    .AdicionaDicionario(tag, tagChave, "codSuspPrinc", "codSuspPrinc", Comp.Utilitarios.Dicionario.EnumDicionario.EnTipoColuna.ULong)
                     .AdicionaDicionario(tag, tagChave, "valorPrinc", "valorPrinc")
 
                     .TagConcluida(tag, tagChave) = True
@@ -429,9 +429,9 @@ Public Class InfoTomadorServicos
             With Me.Dicionario
                 If Not .TagConcluida(tag, tagChave) Then
 
-                    .AdicionaDicionario(tag, tagChave, "tpProcRetAdic", "tpProcRetAdic", Utilitarios.Dicionario.EnumDicionario.EnTipoColuna.Texto)
+                    .AdicionaDicionario(tag, tagChave, "tpProcRetAdic", "tpProcRetAdic", Comp.Utilitarios.Dicionario.EnumDicionario.EnTipoColuna.Texto)
                     .AdicionaDicionario(tag, tagChave, "nrProcRetAdic", "nrProcRetAdic")
-                    .AdicionaDicionario(tag, tagChave, "codSuspAdic", "codSuspAdic", Utilitarios.Dicionario.EnumDicionario.EnTipoColuna.Numero)
+                    .AdicionaDicionario(tag, tagChave, "codSuspAdic", "codSuspAdic", Comp.Utilitarios.Dicionario.EnumDicionario.EnTipoColuna.ULong)
                     .AdicionaDicionario(tag, tagChave, "valorAdic", "valorAdic")
 
 

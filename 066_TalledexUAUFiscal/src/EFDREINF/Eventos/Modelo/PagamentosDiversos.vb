@@ -169,10 +169,10 @@ Namespace EFDREINF.Eventos.Modelo
                     ' same pattern.
                     If Not .TagConcluida(strSessao, strTag) Then
 
-                        .AdicionaDicionario(strSessao, strTag, "ideEvento", "ideEvento", EnumDicionario.EnTipoColuna.enCampoTagBooleana)
-                        .AdicionaDicionario(strSessao, strTag, "ideContri", "ideContri", EnumDicionario.EnTipoColuna.enCampoTagBooleana)
-                        .AdicionaDicionario(strSessao, strTag, "ideBenef", "ideBenef", EnumDicionario.EnTipoColuna.enCampoTagBooleana)
-                        .AdicionaDicionario(strSessao, strTag, "id", "id", EnumDicionario.EnTipoColuna.enCampo)
+                        .AdicionaDicionario(strSessao, strTag, "ideEvento", "ideEvento", EnumDicionario.EnTipoColuna.TipoComplexo)
+                        .AdicionaDicionario(strSessao, strTag, "ideContri", "ideContri", EnumDicionario.EnTipoColuna.TipoComplexo)
+                        .AdicionaDicionario(strSessao, strTag, "ideBenef", "ideBenef", EnumDicionario.EnTipoColuna.TipoComplexo)
+                        .AdicionaDicionario(strSessao, strTag, "id", "id", EnumDicionario.EnTipoColuna.Texto)
 
                         .TagConcluida(strSessao, strTag) = True
                     End If
@@ -207,15 +207,15 @@ Namespace EFDREINF.Eventos.Modelo
 
                 With Dicionario
                     If Not .TagConcluida(strSessao, strTag) Then
-                        .AdicionaDicionario(strSessao, strTag, "codPgto", "codPgto", EnumDicionario.EnTipoColuna.enCampo)
-                        .AdicionaDicionario(strSessao, strTag, "tpInscBenef", "tpInscBenef", EnumDicionario.EnTipoColuna.enCampoTagEnum)
-                        .AdicionaDicionario(strSessao, strTag, "nrInscBenef", "nrInscBenef", EnumDicionario.EnTipoColuna.enCampo)
-                        .AdicionaDicionario(strSessao, strTag, "nmRazaoBenef", "nmRazaoBenef", EnumDicionario.EnTipoColuna.enCampo)
+                        .AdicionaDicionario(strSessao, strTag, "codPgto", "codPgto", EnumDicionario.EnTipoColuna.Texto)
+                        .AdicionaDicionario(strSessao, strTag, "tpInscBenef", "tpInscBenef", EnumDicionario.EnTipoColuna.SByte)
+                        .AdicionaDicionario(strSessao, strTag, "nrInscBenef", "nrInscBenef", EnumDicionario.EnTipoColuna.Texto)
+                        .AdicionaDicionario(strSessao, strTag, "nmRazaoBenef", "nmRazaoBenef", EnumDicionario.EnTipoColuna.Texto)
                         ' These child groups are registered with no column; their fields come from
                         ' the child tags set up by the calls after the binding below.
-                        .AdicionaDicionario(strSessao, strTag, "infoResidExt", String.Empty, EnumDicionario.EnTipoColuna.enCampoTagBooleana)
-                        .AdicionaDicionario(strSessao, strTag, "infoMolestia", String.Empty, EnumDicionario.EnTipoColuna.enCampoTagBooleana)
-                        .AdicionaDicionario(strSessao, strTag, "infoPgto", String.Empty, EnumDicionario.EnTipoColuna.enCampoTagBooleana)
+                        .AdicionaDicionario(strSessao, strTag, "infoResidExt", String.Empty, EnumDicionario.EnTipoColuna.TipoComplexo)
+                        .AdicionaDicionario(strSessao, strTag, "infoMolestia", String.Empty, EnumDicionario.EnTipoColuna.TipoComplexo)
+                        .AdicionaDicionario(strSessao, strTag, "infoPgto", String.Empty, EnumDicionario.EnTipoColuna.TipoComplexo)
 
                         .TagConcluida(strSessao, strTag) = True
                     End If
@@ -247,7 +247,7 @@ Namespace EFDREINF.Eventos.Modelo
 
                 With Dicionario
                     If Not .TagConcluida(strSessao, strTag) Then
-                        .AdicionaDicionario(strSessao, strTag, "ideEstab", String.Empty, EnumDicionario.EnTipoColuna.enCampoTagEnumerados)
+                        .AdicionaDicionario(strSessao, strTag, "ideEstab", String.Empty, EnumDicionario.EnTipoColuna.Lista)
 
                         .TagConcluida(strSessao, strTag) = True
                     End If
@@ -274,10 +274,10 @@ Namespace EFDREINF.Eventos.Modelo
 
                 With Dicionario
                     If Not .TagConcluida(strSessao, strTag) Then
-                        .AdicionaDicionario(strSessao, strTag, "tpInsc", "tpInsc", EnumDicionario.EnTipoColuna.enCampoTagEnum)
-                        .AdicionaDicionario(strSessao, strTag, "nrInsc", "nrInsc", EnumDicionario.EnTipoColuna.enCampo)
-                        .AdicionaDicionario(strSessao, strTag, "pgtoResidBR", "pgtoResidBR", EnumDicionario.EnTipoColuna.enCampoTagBooleana)
-                        .AdicionaDicionario(strSessao, strTag, "pgtoResidExt", "pgtoResidExt", EnumDicionario.EnTipoColuna.enCampoTagBooleana)
+                        .AdicionaDicionario(strSessao, strTag, "tpInsc", "tpInsc", EnumDicionario.EnTipoColuna.SByte)
+                        .AdicionaDicionario(strSessao, strTag, "nrInsc", "nrInsc", EnumDicionario.EnTipoColuna.Texto)
+                        .AdicionaDicionario(strSessao, strTag, "pgtoResidBR", "pgtoResidBR", EnumDicionario.EnTipoColuna.TipoComplexo)
+                        .AdicionaDicionario(strSessao, strTag, "pgtoResidExt", "pgtoResidExt", EnumDicionario.EnTipoColuna.TipoComplexo)
 
                         .TagConcluida(strSessao, strTag) = True
                     End If
@@ -305,11 +305,11 @@ Namespace EFDREINF.Eventos.Modelo
 
                 With Dicionario
                     If Not .TagConcluida(strSessao, strTag) Then
-                        .AdicionaDicionario(strSessao, strTag, "dtPagto", "dtPagto", EnumDicionario.EnTipoColuna.enCampoTagData)
-                        .AdicionaDicionario(strSessao, strTag, "tpRendimento", "tpRendimento", EnumDicionario.EnTipoColuna.enCampo)
-                        .AdicionaDicionario(strSessao, strTag, "formaTributacao", "formaTributacao", EnumDicionario.EnTipoColuna.enCampo)
-                        .AdicionaDicionario(strSessao, strTag, "vlrPgto", "vlrPgto", EnumDicionario.EnTipoColuna.enCampoTagNumerica)
-                        .AdicionaDicionario(strSessao, strTag, "vlrRet", "vlrRet", EnumDicionario.EnTipoColuna.enCampoTagNumerica)
+                        .AdicionaDicionario(strSessao, strTag, "dtPagto", "dtPagto", EnumDicionario.EnTipoColuna.Data)
+                        .AdicionaDicionario(strSessao, strTag, "tpRendimento", "tpRendimento", EnumDicionario.EnTipoColuna.Texto)
+                        .AdicionaDicionario(strSessao, strTag, "formaTributacao", "formaTributacao", EnumDicionario.EnTipoColuna.Texto)
+                        .AdicionaDicionario(strSessao, strTag, "vlrPgto", "vlrPgto", EnumDicionario.EnTipoColuna.Decimo)
+                        .AdicionaDicionario(strSessao, strTag, "vlrRet", "vlrRet", EnumDicionario.EnTipoColuna.Decimo)
 
                         .TagConcluida(strSessao, strTag) = True
                     End If
@@ -333,8 +333,8 @@ Namespace EFDREINF.Eventos.Modelo
 
                 With Dicionario
                     If Not .TagConcluida(strSessao, strTag) Then
-                        .AdicionaDicionario(strSessao, strTag, "pgtoPF", "pgtoPF", EnumDicionario.EnTipoColuna.enCampoTagEnumerados)
-                        .AdicionaDicionario(strSessao, strTag, "pgtoPJ", "pgtoPJ", EnumDicionario.EnTipoColuna.enCampoTagEnumerados)
+                        .AdicionaDicionario(strSessao, strTag, "pgtoPF", "pgtoPF", EnumDicionario.EnTipoColuna.Lista)
+                        .AdicionaDicionario(strSessao, strTag, "pgtoPJ", "pgtoPJ", EnumDicionario.EnTipoColuna.Lista)
 
                         .TagConcluida(strSessao, strTag) = True
                     End If
@@ -366,10 +366,10 @@ Namespace EFDREINF.Eventos.Modelo
                         ' ConsultarPgtoResidenteBRPJ returns. The PF group uses dtPgto for both,
                         ' and the foreign group uses dtPagto for both. Renaming either the alias
                         ' or this column name breaks only this link.
-                        .AdicionaDicionario(strSessao, strTag, "dtPagto", "dtPgto", EnumDicionario.EnTipoColuna.enCampoTagData)
-                        .AdicionaDicionario(strSessao, strTag, "vlrRendTributavel", "vlrRendTributavel", EnumDicionario.EnTipoColuna.enCampoTagNumerica)
-                        .AdicionaDicionario(strSessao, strTag, "vlrRet", "vlrRet", EnumDicionario.EnTipoColuna.enCampoTagNumerica)
-                        .AdicionaDicionario(strSessao, strTag, "infoProcJud", String.Empty, EnumDicionario.EnTipoColuna.enCampoTagEnumerados)
+                        .AdicionaDicionario(strSessao, strTag, "dtPagto", "dtPgto", EnumDicionario.EnTipoColuna.Data)
+                        .AdicionaDicionario(strSessao, strTag, "vlrRendTributavel", "vlrRendTributavel", EnumDicionario.EnTipoColuna.Decimo)
+                        .AdicionaDicionario(strSessao, strTag, "vlrRet", "vlrRet", EnumDicionario.EnTipoColuna.Decimo)
+                        .AdicionaDicionario(strSessao, strTag, "infoProcJud", String.Empty, EnumDicionario.EnTipoColuna.Lista)
 
                         .TagConcluida(strSessao, strTag) = True
                     End If
@@ -393,11 +393,11 @@ Namespace EFDREINF.Eventos.Modelo
 
                 With Dicionario
                     If Not .TagConcluida(strSessao, strTag) Then
-                        .AdicionaDicionario(strSessao, strTag, "nrProcJud", "nrProcJud", EnumDicionario.EnTipoColuna.enCampo)
-                        .AdicionaDicionario(strSessao, strTag, "codSusp", "codSusp", EnumDicionario.EnTipoColuna.enCampo)
-                        .AdicionaDicionario(strSessao, strTag, "indOrigemRecursos", "indOrigemRecursos", EnumDicionario.EnTipoColuna.enCampo)
-                        .AdicionaDicionario(strSessao, strTag, "despProcJud", String.Empty, EnumDicionario.EnTipoColuna.enCampoTagBooleana)
-                        .AdicionaDicionario(strSessao, strTag, "origemRecursos", String.Empty, EnumDicionario.EnTipoColuna.enCampoTagBooleana)
+                        .AdicionaDicionario(strSessao, strTag, "nrProcJud", "nrProcJud", EnumDicionario.EnTipoColuna.Texto)
+                        .AdicionaDicionario(strSessao, strTag, "codSusp", "codSusp", EnumDicionario.EnTipoColuna.Texto)
+                        .AdicionaDicionario(strSessao, strTag, "indOrigemRecursos", "indOrigemRecursos", EnumDicionario.EnTipoColuna.Texto)
+                        .AdicionaDicionario(strSessao, strTag, "despProcJud", String.Empty, EnumDicionario.EnTipoColuna.TipoComplexo)
+                        .AdicionaDicionario(strSessao, strTag, "origemRecursos", String.Empty, EnumDicionario.EnTipoColuna.TipoComplexo)
 
                         .TagConcluida(strSessao, strTag) = True
                     End If
@@ -422,7 +422,7 @@ Namespace EFDREINF.Eventos.Modelo
 
                 With Dicionario
                     If Not .TagConcluida(strSessao, strTag) Then
-                        .AdicionaDicionario(strSessao, strTag, "cnpjOrigemRecursos", "cnpjOrigemRecursos", EnumDicionario.EnTipoColuna.enCampo)
+                        .AdicionaDicionario(strSessao, strTag, "cnpjOrigemRecursos", "cnpjOrigemRecursos", EnumDicionario.EnTipoColuna.Texto)
 
                         .TagConcluida(strSessao, strTag) = True
                     End If
@@ -446,9 +446,9 @@ Namespace EFDREINF.Eventos.Modelo
 
                 With Dicionario
                     If Not .TagConcluida(strSessao, strTag) Then
-                        .AdicionaDicionario(strSessao, strTag, "vlrDespCustas", "vlrDespCustas", EnumDicionario.EnTipoColuna.enCampoTagNumerica)
-                        .AdicionaDicionario(strSessao, strTag, "vlrDespAdvogados", "vlrDespAdvogados", EnumDicionario.EnTipoColuna.enCampoTagNumerica)
-                        .AdicionaDicionario(strSessao, strTag, "ideAdvogado", String.Empty, EnumDicionario.EnTipoColuna.enCampoTagEnumerados)
+                        .AdicionaDicionario(strSessao, strTag, "vlrDespCustas", "vlrDespCustas", EnumDicionario.EnTipoColuna.Decimo)
+                        .AdicionaDicionario(strSessao, strTag, "vlrDespAdvogados", "vlrDespAdvogados", EnumDicionario.EnTipoColuna.Decimo)
+                        .AdicionaDicionario(strSessao, strTag, "ideAdvogado", String.Empty, EnumDicionario.EnTipoColuna.Lista)
 
                         .TagConcluida(strSessao, strTag) = True
                     End If
@@ -474,18 +474,18 @@ Namespace EFDREINF.Eventos.Modelo
 
                 With Dicionario
                     If Not .TagConcluida(strSessao, strTag) Then
-                        .AdicionaDicionario(strSessao, strTag, "dtPgto", "dtPgto", EnumDicionario.EnTipoColuna.enCampoTagData)
-                        .AdicionaDicionario(strSessao, strTag, "indSuspExig", "indSuspExig", EnumDicionario.EnTipoColuna.enCampo)
-                        .AdicionaDicionario(strSessao, strTag, "indDecTerceiro", "indDecTerceiro", EnumDicionario.EnTipoColuna.enCampo)
-                        .AdicionaDicionario(strSessao, strTag, "vlrRendTributavel", "vlrRendTributavel", EnumDicionario.EnTipoColuna.enCampoTagNumerica)
-                        .AdicionaDicionario(strSessao, strTag, "vlrIRRF", "vlrIRRF", EnumDicionario.EnTipoColuna.enCampoTagNumerica)
-                        .AdicionaDicionario(strSessao, strTag, "detDeducao", String.Empty, EnumDicionario.EnTipoColuna.enCampoTagEnumerados)
-                        .AdicionaDicionario(strSessao, strTag, "rendIsento", String.Empty, EnumDicionario.EnTipoColuna.enCampoTagEnumerados)
-                        .AdicionaDicionario(strSessao, strTag, "detCompet", String.Empty, EnumDicionario.EnTipoColuna.enCampoTagEnumerados)
-                        .AdicionaDicionario(strSessao, strTag, "compJud", String.Empty, EnumDicionario.EnTipoColuna.enCampoTagBooleana)
-                        .AdicionaDicionario(strSessao, strTag, "infoRRA", String.Empty, EnumDicionario.EnTipoColuna.enCampoTagEnumerados)
-                        .AdicionaDicionario(strSessao, strTag, "infoProcJud", String.Empty, EnumDicionario.EnTipoColuna.enCampoTagEnumerados)
-                        .AdicionaDicionario(strSessao, strTag, "depJudicial", String.Empty, EnumDicionario.EnTipoColuna.enCampoTagBooleana)
+                        .AdicionaDicionario(strSessao, strTag, "dtPgto", "dtPgto", EnumDicionario.EnTipoColuna.Data)
+                        .AdicionaDicionario(strSessao, strTag, "indSuspExig", "indSuspExig", EnumDicionario.EnTipoColuna.Texto)
+                        .AdicionaDicionario(strSessao, strTag, "indDecTerceiro", "indDecTerceiro", EnumDicionario.EnTipoColuna.Texto)
+                        .AdicionaDicionario(strSessao, strTag, "vlrRendTributavel", "vlrRendTributavel", EnumDicionario.EnTipoColuna.Decimo)
+                        .AdicionaDicionario(strSessao, strTag, "vlrIRRF", "vlrIRRF", EnumDicionario.EnTipoColuna.Decimo)
+                        .AdicionaDicionario(strSessao, strTag, "detDeducao", String.Empty, EnumDicionario.EnTipoColuna.Lista)
+                        .AdicionaDicionario(strSessao, strTag, "rendIsento", String.Empty, EnumDicionario.EnTipoColuna.Lista)
+                        .AdicionaDicionario(strSessao, strTag, "detCompet", String.Empty, EnumDicionario.EnTipoColuna.Lista)
+                        .AdicionaDicionario(strSessao, strTag, "compJud", String.Empty, EnumDicionario.EnTipoColuna.TipoComplexo)
+                        .AdicionaDicionario(strSessao, strTag, "infoRRA", String.Empty, EnumDicionario.EnTipoColuna.Lista)
+                        .AdicionaDicionario(strSessao, strTag, "infoProcJud", String.Empty, EnumDicionario.EnTipoColuna.Lista)
+                        .AdicionaDicionario(strSessao, strTag, "depJudicial", String.Empty, EnumDicionario.EnTipoColuna.TipoComplexo)
 
                         .TagConcluida(strSessao, strTag) = True
                     End If
@@ -514,7 +514,7 @@ Namespace EFDREINF.Eventos.Modelo
 
                 With Dicionario
                     If Not .TagConcluida(strSessao, strTag) Then
-                        .AdicionaDicionario(strSessao, strTag, "vlrDepJudicial", "vlrDepJudicial", EnumDicionario.EnTipoColuna.enCampoTagNumerica)
+                        .AdicionaDicionario(strSessao, strTag, "vlrDepJudicial", "vlrDepJudicial", EnumDicionario.EnTipoColuna.Decimo)
 
                         .TagConcluida(strSessao, strTag) = True
                     End If
@@ -535,11 +535,11 @@ Namespace EFDREINF.Eventos.Modelo
 
                 With Dicionario
                     If Not .TagConcluida(strSessao, strTag) Then
-                        .AdicionaDicionario(strSessao, strTag, "nrProcJud", "nrProcJud", EnumDicionario.EnTipoColuna.enCampo)
-                        .AdicionaDicionario(strSessao, strTag, "codSusp", "codSusp", EnumDicionario.EnTipoColuna.enCampo)
-                        .AdicionaDicionario(strSessao, strTag, "indOrigemRecursos", "indOrigemRecursos", EnumDicionario.EnTipoColuna.enCampo)
-                        .AdicionaDicionario(strSessao, strTag, "despProcJud", String.Empty, EnumDicionario.EnTipoColuna.enCampoTagBooleana)
-                        .AdicionaDicionario(strSessao, strTag, "origemRecursos", String.Empty, EnumDicionario.EnTipoColuna.enCampoTagBooleana)
+                        .AdicionaDicionario(strSessao, strTag, "nrProcJud", "nrProcJud", EnumDicionario.EnTipoColuna.Texto)
+                        .AdicionaDicionario(strSessao, strTag, "codSusp", "codSusp", EnumDicionario.EnTipoColuna.Texto)
+                        .AdicionaDicionario(strSessao, strTag, "indOrigemRecursos", "indOrigemRecursos", EnumDicionario.EnTipoColuna.Texto)
+                        .AdicionaDicionario(strSessao, strTag, "despProcJud", String.Empty, EnumDicionario.EnTipoColuna.TipoComplexo)
+                        .AdicionaDicionario(strSessao, strTag, "origemRecursos", String.Empty, EnumDicionario.EnTipoColuna.TipoComplexo)
 
                         .TagConcluida(strSessao, strTag) = True
                     End If
@@ -564,7 +564,7 @@ Namespace EFDREINF.Eventos.Modelo
 
                 With Dicionario
                     If Not .TagConcluida(strSessao, strTag) Then
-                        .AdicionaDicionario(strSessao, strTag, "cnpjOrigemRecursos", "cnpjOrigemRecursos", EnumDicionario.EnTipoColuna.enCampo)
+                        .AdicionaDicionario(strSessao, strTag, "cnpjOrigemRecursos", "cnpjOrigemRecursos", EnumDicionario.EnTipoColuna.Texto)
 
                         .TagConcluida(strSessao, strTag) = True
                     End If
@@ -586,9 +586,9 @@ Namespace EFDREINF.Eventos.Modelo
 
                 With Dicionario
                     If Not .TagConcluida(strSessao, strTag) Then
-                        .AdicionaDicionario(strSessao, strTag, "vlrDespCustas", "vlrDespCustas", EnumDicionario.EnTipoColuna.enCampoTagNumerica)
-                        .AdicionaDicionario(strSessao, strTag, "vlrDespAdvogados", "vlrDespAdvogados", EnumDicionario.EnTipoColuna.enCampoTagNumerica)
-                        .AdicionaDicionario(strSessao, strTag, "ideAdvogado", String.Empty, EnumDicionario.EnTipoColuna.enCampoTagEnumerados)
+                        .AdicionaDicionario(strSessao, strTag, "vlrDespCustas", "vlrDespCustas", EnumDicionario.EnTipoColuna.Decimo)
+                        .AdicionaDicionario(strSessao, strTag, "vlrDespAdvogados", "vlrDespAdvogados", EnumDicionario.EnTipoColuna.Decimo)
+                        .AdicionaDicionario(strSessao, strTag, "ideAdvogado", String.Empty, EnumDicionario.EnTipoColuna.Lista)
 
                         .TagConcluida(strSessao, strTag) = True
                     End If
@@ -613,12 +613,12 @@ Namespace EFDREINF.Eventos.Modelo
 
                 With Dicionario
                     If Not .TagConcluida(strSessao, strTag) Then
-                        .AdicionaDicionario(strSessao, strTag, "tpProcRRA", "tpProcRRA", EnumDicionario.EnTipoColuna.enCampoTagEnum)
-                        .AdicionaDicionario(strSessao, strTag, "nrProcRRA", "nrProcRRA", EnumDicionario.EnTipoColuna.enCampo)
-                        .AdicionaDicionario(strSessao, strTag, "codSusp", "codSusp", EnumDicionario.EnTipoColuna.enCampo)
-                        .AdicionaDicionario(strSessao, strTag, "natRRA", "natRRA", EnumDicionario.EnTipoColuna.enCampo)
-                        .AdicionaDicionario(strSessao, strTag, "qtdMesesRRA", "qtdMesesRRA", EnumDicionario.EnTipoColuna.enCampo)
-                        .AdicionaDicionario(strSessao, strTag, "despProcJud", String.Empty, EnumDicionario.EnTipoColuna.enCampoTagBooleana)
+                        .AdicionaDicionario(strSessao, strTag, "tpProcRRA", "tpProcRRA", EnumDicionario.EnTipoColuna.SByte)
+                        .AdicionaDicionario(strSessao, strTag, "nrProcRRA", "nrProcRRA", EnumDicionario.EnTipoColuna.Texto)
+                        .AdicionaDicionario(strSessao, strTag, "codSusp", "codSusp", EnumDicionario.EnTipoColuna.Texto)
+                        .AdicionaDicionario(strSessao, strTag, "natRRA", "natRRA", EnumDicionario.EnTipoColuna.Texto)
+                        .AdicionaDicionario(strSessao, strTag, "qtdMesesRRA", "qtdMesesRRA", EnumDicionario.EnTipoColuna.Texto)
+                        .AdicionaDicionario(strSessao, strTag, "despProcJud", String.Empty, EnumDicionario.EnTipoColuna.TipoComplexo)
 
                         .TagConcluida(strSessao, strTag) = True
                     End If
@@ -642,9 +642,9 @@ Namespace EFDREINF.Eventos.Modelo
 
                 With Dicionario
                     If Not .TagConcluida(strSessao, strTag) Then
-                        .AdicionaDicionario(strSessao, strTag, "vlrDespCustas", "vlrDespCustas", EnumDicionario.EnTipoColuna.enCampoTagNumerica)
-                        .AdicionaDicionario(strSessao, strTag, "vlrDespAdvogados", "vlrDespAdvogados", EnumDicionario.EnTipoColuna.enCampoTagNumerica)
-                        .AdicionaDicionario(strSessao, strTag, "ideAdvogado", "ideAdvogado", EnumDicionario.EnTipoColuna.enCampoTagEnumerados)
+                        .AdicionaDicionario(strSessao, strTag, "vlrDespCustas", "vlrDespCustas", EnumDicionario.EnTipoColuna.Decimo)
+                        .AdicionaDicionario(strSessao, strTag, "vlrDespAdvogados", "vlrDespAdvogados", EnumDicionario.EnTipoColuna.Decimo)
+                        .AdicionaDicionario(strSessao, strTag, "ideAdvogado", "ideAdvogado", EnumDicionario.EnTipoColuna.Lista)
 
                         .TagConcluida(strSessao, strTag) = True
                     End If
@@ -671,9 +671,9 @@ Namespace EFDREINF.Eventos.Modelo
 
                 With Dicionario
                     If Not .TagConcluida(strSessao, strTag) Then
-                        .AdicionaDicionario(strSessao, strTag, "tpInscAdvogado", "tpInscAdvogado", EnumDicionario.EnTipoColuna.enCampoTagEnum)
-                        .AdicionaDicionario(strSessao, strTag, "nrInscAdvogado", "nrInscAdvogado", EnumDicionario.EnTipoColuna.enCampo)
-                        .AdicionaDicionario(strSessao, strTag, "vlrAdvogado", "vlrAdvogado", EnumDicionario.EnTipoColuna.enCampoTagNumerica)
+                        .AdicionaDicionario(strSessao, strTag, "tpInscAdvogado", "tpInscAdvogado", EnumDicionario.EnTipoColuna.SByte)
+                        .AdicionaDicionario(strSessao, strTag, "nrInscAdvogado", "nrInscAdvogado", EnumDicionario.EnTipoColuna.Texto)
+                        .AdicionaDicionario(strSessao, strTag, "vlrAdvogado", "vlrAdvogado", EnumDicionario.EnTipoColuna.Decimo)
 
                         .TagConcluida(strSessao, strTag) = True
                     End If
@@ -697,9 +697,9 @@ Namespace EFDREINF.Eventos.Modelo
 
                 With Dicionario
                     If Not .TagConcluida(strSessao, strTag) Then
-                        .AdicionaDicionario(strSessao, strTag, "tpInscAdvogado", "tpInscAdvogado", EnumDicionario.EnTipoColuna.enCampoTagEnum)
-                        .AdicionaDicionario(strSessao, strTag, "nrInscAdvogado", "nrInscAdvogado", EnumDicionario.EnTipoColuna.enCampo)
-                        .AdicionaDicionario(strSessao, strTag, "vlrAdvogado", "vlrAdvogado", EnumDicionario.EnTipoColuna.enCampoTagNumerica)
+                        .AdicionaDicionario(strSessao, strTag, "tpInscAdvogado", "tpInscAdvogado", EnumDicionario.EnTipoColuna.SByte)
+                        .AdicionaDicionario(strSessao, strTag, "nrInscAdvogado", "nrInscAdvogado", EnumDicionario.EnTipoColuna.Texto)
+                        .AdicionaDicionario(strSessao, strTag, "vlrAdvogado", "vlrAdvogado", EnumDicionario.EnTipoColuna.Decimo)
 
                         .TagConcluida(strSessao, strTag) = True
                     End If
@@ -720,8 +720,8 @@ Namespace EFDREINF.Eventos.Modelo
 
                 With Dicionario
                     If Not .TagConcluida(strSessao, strTag) Then
-                        .AdicionaDicionario(strSessao, strTag, "vlrCompAnoCalend", "vlrCompAnoCalend", EnumDicionario.EnTipoColuna.enCampoTagNumerica)
-                        .AdicionaDicionario(strSessao, strTag, "vlrCompAnoAnt", "vlrCompAnoAnt", EnumDicionario.EnTipoColuna.enCampoTagNumerica)
+                        .AdicionaDicionario(strSessao, strTag, "vlrCompAnoCalend", "vlrCompAnoCalend", EnumDicionario.EnTipoColuna.Decimo)
+                        .AdicionaDicionario(strSessao, strTag, "vlrCompAnoAnt", "vlrCompAnoAnt", EnumDicionario.EnTipoColuna.Decimo)
 
                         .TagConcluida(strSessao, strTag) = True
                     End If
@@ -742,9 +742,9 @@ Namespace EFDREINF.Eventos.Modelo
 
                 With Dicionario
                     If Not .TagConcluida(strSessao, strTag) Then
-                        .AdicionaDicionario(strSessao, strTag, "indPerReferencia", "indPerReferencia", EnumDicionario.EnTipoColuna.enCampo)
-                        .AdicionaDicionario(strSessao, strTag, "perRefPagto", "perRefPagto", EnumDicionario.EnTipoColuna.enCampo)
-                        .AdicionaDicionario(strSessao, strTag, "vlrRendTributavel", "vlrRendTributavel", EnumDicionario.EnTipoColuna.enCampoTagNumerica)
+                        .AdicionaDicionario(strSessao, strTag, "indPerReferencia", "indPerReferencia", EnumDicionario.EnTipoColuna.Texto)
+                        .AdicionaDicionario(strSessao, strTag, "perRefPagto", "perRefPagto", EnumDicionario.EnTipoColuna.Texto)
+                        .AdicionaDicionario(strSessao, strTag, "vlrRendTributavel", "vlrRendTributavel", EnumDicionario.EnTipoColuna.Decimo)
 
                         .TagConcluida(strSessao, strTag) = True
                     End If
@@ -765,9 +765,9 @@ Namespace EFDREINF.Eventos.Modelo
 
                 With Dicionario
                     If Not .TagConcluida(strSessao, strTag) Then
-                        .AdicionaDicionario(strSessao, strTag, "tpIsencao", "tpIsencao", EnumDicionario.EnTipoColuna.enCampo)
-                        .AdicionaDicionario(strSessao, strTag, "vlrIsento", "vlrIsento", EnumDicionario.EnTipoColuna.enCampoTagNumerica)
-                        .AdicionaDicionario(strSessao, strTag, "descRendimento", "descRendimento", EnumDicionario.EnTipoColuna.enCampo)
+                        .AdicionaDicionario(strSessao, strTag, "tpIsencao", "tpIsencao", EnumDicionario.EnTipoColuna.Texto)
+                        .AdicionaDicionario(strSessao, strTag, "vlrIsento", "vlrIsento", EnumDicionario.EnTipoColuna.Decimo)
+                        .AdicionaDicionario(strSessao, strTag, "descRendimento", "descRendimento", EnumDicionario.EnTipoColuna.Texto)
 
                         .TagConcluida(strSessao, strTag) = True
                     End If
@@ -788,8 +788,8 @@ Namespace EFDREINF.Eventos.Modelo
 
                 With Dicionario
                     If Not .TagConcluida(strSessao, strTag) Then
-                        .AdicionaDicionario(strSessao, strTag, "indTpDeducao", "indTpDeducao", EnumDicionario.EnTipoColuna.enCampo)
-                        .AdicionaDicionario(strSessao, strTag, "vlrDeducao", "vlrDeducao", EnumDicionario.EnTipoColuna.enCampoTagNumerica)
+                        .AdicionaDicionario(strSessao, strTag, "indTpDeducao", "indTpDeducao", EnumDicionario.EnTipoColuna.Texto)
+                        .AdicionaDicionario(strSessao, strTag, "vlrDeducao", "vlrDeducao", EnumDicionario.EnTipoColuna.Decimo)
 
                         .TagConcluida(strSessao, strTag) = True
                     End If
@@ -813,7 +813,7 @@ Namespace EFDREINF.Eventos.Modelo
 
                 With Dicionario
                     If Not .TagConcluida(strSessao, strTag) Then
-                        .AdicionaDicionario(strSessao, strTag, "dtLaudo", "dtLaudo", EnumDicionario.EnTipoColuna.enCampoTagData)
+                        .AdicionaDicionario(strSessao, strTag, "dtLaudo", "dtLaudo", EnumDicionario.EnTipoColuna.Data)
 
                         .TagConcluida(strSessao, strTag) = True
                     End If
@@ -838,8 +838,8 @@ Namespace EFDREINF.Eventos.Modelo
 
                 With Dicionario
                     If Not .TagConcluida(strSessao, strTag) Then
-                        .AdicionaDicionario(strSessao, strTag, "infoEnder", String.Empty, EnumDicionario.EnTipoColuna.enCampoTagBooleana)
-                        .AdicionaDicionario(strSessao, strTag, "infoFiscal", String.Empty, EnumDicionario.EnTipoColuna.enCampoTagBooleana)
+                        .AdicionaDicionario(strSessao, strTag, "infoEnder", String.Empty, EnumDicionario.EnTipoColuna.TipoComplexo)
+                        .AdicionaDicionario(strSessao, strTag, "infoFiscal", String.Empty, EnumDicionario.EnTipoColuna.TipoComplexo)
 
                         .TagConcluida(strSessao, strTag) = True
                     End If
@@ -865,16 +865,16 @@ Namespace EFDREINF.Eventos.Modelo
                 With Dicionario
                     If Not .TagConcluida(strSessao, strTag) Then
 
-                        .AdicionaDicionario(strSessao, strTag, "paisResid", "paisResid", EnumDicionario.EnTipoColuna.enCampo)
+                        .AdicionaDicionario(strSessao, strTag, "paisResid", "paisResid", EnumDicionario.EnTipoColuna.Texto)
                         ' The address tags read the *_pend columns returned by
                         ' gerConsulta.ConsultarEndereco, not columns from this class. For example,
                         ' dscLograd reads Endereco_pend and codPostal reads CEP_pend.
-                        .AdicionaDicionario(strSessao, strTag, "dscLograd", "Endereco_pend", EnumDicionario.EnTipoColuna.enCampo)
-                        .AdicionaDicionario(strSessao, strTag, "nrLograd", "NumLogr_pend", EnumDicionario.EnTipoColuna.enCampo)
-                        .AdicionaDicionario(strSessao, strTag, "complem", "ComplEndereco_pend", EnumDicionario.EnTipoColuna.enCampo)
-                        .AdicionaDicionario(strSessao, strTag, "bairro", "Bairro_pend", EnumDicionario.EnTipoColuna.enCampo)
-                        .AdicionaDicionario(strSessao, strTag, "cidade", "Cidade_pend", EnumDicionario.EnTipoColuna.enCampo)
-                        .AdicionaDicionario(strSessao, strTag, "codPostal", "CEP_pend", EnumDicionario.EnTipoColuna.enCampo)
+                        .AdicionaDicionario(strSessao, strTag, "dscLograd", "Endereco_pend", EnumDicionario.EnTipoColuna.Texto)
+                        .AdicionaDicionario(strSessao, strTag, "nrLograd", "NumLogr_pend", EnumDicionario.EnTipoColuna.Texto)
+                        .AdicionaDicionario(strSessao, strTag, "complem", "ComplEndereco_pend", EnumDicionario.EnTipoColuna.Texto)
+                        .AdicionaDicionario(strSessao, strTag, "bairro", "Bairro_pend", EnumDicionario.EnTipoColuna.Texto)
+                        .AdicionaDicionario(strSessao, strTag, "cidade", "Cidade_pend", EnumDicionario.EnTipoColuna.Texto)
+                        .AdicionaDicionario(strSessao, strTag, "codPostal", "CEP_pend", EnumDicionario.EnTipoColuna.Texto)
 
                         .TagConcluida(strSessao, strTag) = True
                     End If
@@ -899,9 +899,9 @@ Namespace EFDREINF.Eventos.Modelo
 
                 With Dicionario
                     If Not .TagConcluida(strSessao, strTag) Then
-                        .AdicionaDicionario(strSessao, strTag, "indNIF", "indNIF", EnumDicionario.EnTipoColuna.enCampoTagEnum)
-                        .AdicionaDicionario(strSessao, strTag, "nifBenef", "nifBenef", EnumDicionario.EnTipoColuna.enCampo)
-                        .AdicionaDicionario(strSessao, strTag, "relFontePagad", "relFontePagad", EnumDicionario.EnTipoColuna.enCampo)
+                        .AdicionaDicionario(strSessao, strTag, "indNIF", "indNIF", EnumDicionario.EnTipoColuna.SByte)
+                        .AdicionaDicionario(strSessao, strTag, "nifBenef", "nifBenef", EnumDicionario.EnTipoColuna.Texto)
+                        .AdicionaDicionario(strSessao, strTag, "relFontePagad", "relFontePagad", EnumDicionario.EnTipoColuna.Texto)
 
                         .TagConcluida(strSessao, strTag) = True
                     End If
@@ -926,8 +926,8 @@ Namespace EFDREINF.Eventos.Modelo
 
                         ' iniValid reads the column iniValideReinf, while fimValid reads a column
                         ' of its own name.
-                        .AdicionaDicionario(strSessao, strTag, "iniValid", "iniValideReinf", EnumDicionario.EnTipoColuna.enCampo)
-                        .AdicionaDicionario(strSessao, strTag, "fimValid", "fimValid", EnumDicionario.EnTipoColuna.enCampo)
+                        .AdicionaDicionario(strSessao, strTag, "iniValid", "iniValideReinf", EnumDicionario.EnTipoColuna.Texto)
+                        .AdicionaDicionario(strSessao, strTag, "fimValid", "fimValid", EnumDicionario.EnTipoColuna.Texto)
                         ' The formatter is named as a string on ReinfUtil, so renaming
                         ' FormataDataPadraoESocial breaks both validity fields.
                         .AdicionaFormatoItemTag(strSessao, strTag, "iniValid", Nothing, GetType(ReinfUtil), "FormataDataPadraoESocial")
@@ -955,17 +955,17 @@ Namespace EFDREINF.Eventos.Modelo
                     strSessao = "infoCadastro"
 
                     If Not .TagConcluida(strSessao, strTag) Then
-                        .AdicionaDicionario(strSessao, strTag, "classTrib", "classTrib", EnumDicionario.EnTipoColuna.enCampo)
-                        .AdicionaDicionario(strSessao, strTag, "indEscrituracao", "indEscrituracao", EnumDicionario.EnTipoColuna.enCampo)
-                        .AdicionaDicionario(strSessao, strTag, "indDesoneracao", "indDesoneracao", EnumDicionario.EnTipoColuna.enCampo)
+                        .AdicionaDicionario(strSessao, strTag, "classTrib", "classTrib", EnumDicionario.EnTipoColuna.Texto)
+                        .AdicionaDicionario(strSessao, strTag, "indEscrituracao", "indEscrituracao", EnumDicionario.EnTipoColuna.UInt32)
+                        .AdicionaDicionario(strSessao, strTag, "indDesoneracao", "indDesoneracao", EnumDicionario.EnTipoColuna.UInt32)
                         ' The tag indAcordoIsenMulta reads the column indAcordoIsenMultaReinf.
-                        .AdicionaDicionario(strSessao, strTag, "indAcordoIsenMulta", "indAcordoIsenMultaReinf", EnumDicionario.EnTipoColuna.enCampo)
-                        .AdicionaDicionario(strSessao, strTag, "indSitPJ", "indSitPJ", EnumDicionario.EnTipoColuna.enCampo)
+                        .AdicionaDicionario(strSessao, strTag, "indAcordoIsenMulta", "indAcordoIsenMultaReinf", EnumDicionario.EnTipoColuna.UInt32)
+                        .AdicionaDicionario(strSessao, strTag, "indSitPJ", "indSitPJ", EnumDicionario.EnTipoColuna.UInt32)
                         ' contato, softHouse and infoEFR are groups with no column of their own;
                         ' their fields come from the three Tag calls after the binding below.
-                        .AdicionaDicionario(strSessao, strTag, "contato", "", EnumDicionario.EnTipoColuna.enCampoTagBooleana)
-                        .AdicionaDicionario(strSessao, strTag, "softHouse", "", EnumDicionario.EnTipoColuna.enCampoTagEnumerados)
-                        .AdicionaDicionario(strSessao, strTag, "infoEFR", "", EnumDicionario.EnTipoColuna.enCampo)
+                        .AdicionaDicionario(strSessao, strTag, "contato", "", EnumDicionario.EnTipoColuna.TipoComplexo)
+                        .AdicionaDicionario(strSessao, strTag, "softHouse", "", EnumDicionario.EnTipoColuna.Lista)
+                        .AdicionaDicionario(strSessao, strTag, "infoEFR", "", EnumDicionario.EnTipoColuna.TipoComplexo)
 
                         .TagConcluida(strSessao, strTag) = True
                     End If
@@ -992,11 +992,11 @@ Namespace EFDREINF.Eventos.Modelo
                     strTag = "ReinfEvtInfoContriInfoContriInclusaoInfoCadastroContato"
 
                     If Not .TagConcluida(strSessao, strTag) Then
-                        .AdicionaDicionario(strSessao, strTag, "nmCtt", "nmCtt", EnumDicionario.EnTipoColuna.enCampo)
-                        .AdicionaDicionario(strSessao, strTag, "cpfCtt", "cpfCtt", EnumDicionario.EnTipoColuna.enCampo)
-                        .AdicionaDicionario(strSessao, strTag, "foneFixo", "foneFixo", EnumDicionario.EnTipoColuna.enCampo)
-                        .AdicionaDicionario(strSessao, strTag, "foneCel", "foneCel", EnumDicionario.EnTipoColuna.enCampo)
-                        .AdicionaDicionario(strSessao, strTag, "email", "email", EnumDicionario.EnTipoColuna.enCampo)
+                        .AdicionaDicionario(strSessao, strTag, "nmCtt", "nmCtt", EnumDicionario.EnTipoColuna.Texto)
+                        .AdicionaDicionario(strSessao, strTag, "cpfCtt", "cpfCtt", EnumDicionario.EnTipoColuna.Texto)
+                        .AdicionaDicionario(strSessao, strTag, "foneFixo", "foneFixo", EnumDicionario.EnTipoColuna.Texto)
+                        .AdicionaDicionario(strSessao, strTag, "foneCel", "foneCel", EnumDicionario.EnTipoColuna.Texto)
+                        .AdicionaDicionario(strSessao, strTag, "email", "email", EnumDicionario.EnTipoColuna.Texto)
 
                         .TagConcluida(strSessao, strTag) = True
                     End If
@@ -1020,8 +1020,8 @@ Namespace EFDREINF.Eventos.Modelo
                     strTag = "ReinfEvtInfoContriInfoContriInclusaoInfoCadastroInfoEFR"
 
                     If Not .TagConcluida(strSessao, strTag) Then
-                        .AdicionaDicionario(strSessao, strTag, "ideEFR", "ideEFR", EnumDicionario.EnTipoColuna.enCampo)
-                        .AdicionaDicionario(strSessao, strTag, "cnpjEFR", "cnpjEFR", EnumDicionario.EnTipoColuna.enCampo)
+                        .AdicionaDicionario(strSessao, strTag, "ideEFR", "ideEFR", EnumDicionario.EnTipoColuna.Texto)
+                        .AdicionaDicionario(strSessao, strTag, "cnpjEFR", "cnpjEFR", EnumDicionario.EnTipoColuna.Texto)
 
                         .TagConcluida(strSessao, strTag) = True
                     End If
@@ -1045,11 +1045,11 @@ Namespace EFDREINF.Eventos.Modelo
                     strTag = "ReinfEvtInfoContriInfoContriInclusaoInfoCadastroSoftHouse"
 
                     If Not .TagConcluida(strSessao, strTag) Then
-                        .AdicionaDicionario(strSessao, strTag, "cnpjSoftHouse", "cnpjSoftHouse", EnumDicionario.EnTipoColuna.enCampo)
-                        .AdicionaDicionario(strSessao, strTag, "nmRazao", "nmRazao", EnumDicionario.EnTipoColuna.enCampo)
-                        .AdicionaDicionario(strSessao, strTag, "nmCont", "nmCont", EnumDicionario.EnTipoColuna.enCampo)
-                        .AdicionaDicionario(strSessao, strTag, "telefone", "telefone", EnumDicionario.EnTipoColuna.enCampo)
-                        .AdicionaDicionario(strSessao, strTag, "email", "email", EnumDicionario.EnTipoColuna.enCampo)
+                        .AdicionaDicionario(strSessao, strTag, "cnpjSoftHouse", "cnpjSoftHouse", EnumDicionario.EnTipoColuna.Texto)
+                        .AdicionaDicionario(strSessao, strTag, "nmRazao", "nmRazao", EnumDicionario.EnTipoColuna.Texto)
+                        .AdicionaDicionario(strSessao, strTag, "nmCont", "nmCont", EnumDicionario.EnTipoColuna.Texto)
+                        .AdicionaDicionario(strSessao, strTag, "telefone", "telefone", EnumDicionario.EnTipoColuna.Texto)
+                        .AdicionaDicionario(strSessao, strTag, "email", "email", EnumDicionario.EnTipoColuna.Texto)
 
                         .TagConcluida(strSessao, strTag) = True
                     End If

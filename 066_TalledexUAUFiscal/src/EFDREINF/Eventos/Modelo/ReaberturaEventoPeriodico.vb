@@ -124,9 +124,9 @@ Namespace EFDREINF.Eventos.Modelo
                     ' methods are set on every call so that they use the current event.
                     If Not (.TagConcluida(noEvento, tag)) Then
 
-                        Dicionario.AdicionaDicionario(noEvento, tag, "ideEvento", "ideEvento", Comp.Utilitarios.Dicionario.EnumDicionario.EnTipoColuna.entcObjeto, False, Nothing, "", 0)
-                        Dicionario.AdicionaDicionario(noEvento, tag, "ideContri", "ideContri", Comp.Utilitarios.Dicionario.EnumDicionario.EnTipoColuna.entcObjeto, False, Nothing, "", 0)
-                        Dicionario.AdicionaDicionario(noEvento, tag, "id", "id", Comp.Utilitarios.Dicionario.EnumDicionario.EnTipoColuna.entcTexto, False, Nothing, "", 0)
+                        Dicionario.AdicionaDicionario(noEvento, tag, "ideEvento", "ideEvento", Comp.Utilitarios.Dicionario.EnumDicionario.EnTipoColuna.TipoComplexo, False, Nothing, "", 0)
+                        Dicionario.AdicionaDicionario(noEvento, tag, "ideContri", "ideContri", Comp.Utilitarios.Dicionario.EnumDicionario.EnTipoColuna.TipoComplexo, False, Nothing, "", 0)
+                        Dicionario.AdicionaDicionario(noEvento, tag, "id", "id", Comp.Utilitarios.Dicionario.EnumDicionario.EnTipoColuna.Texto, False, Nothing, "", 0)
 
                         .TagConcluida(noEvento, tag) = True
                     End If

@@ -149,10 +149,10 @@ Namespace EFDREINF.Eventos.Modelo
 
                         ' Entries with an empty column name are containers that nested tags fill.
                         ' Only "id" maps to a column.
-                        Dicionario.AdicionaDicionario(noEvento, tag, "ideEvento", "", Comp.Utilitarios.Dicionario.EnumDicionario.EnTipoColuna.entcObjeto, False, Nothing, "", 0)
-                        Dicionario.AdicionaDicionario(noEvento, tag, "ideContri", "", Comp.Utilitarios.Dicionario.EnumDicionario.EnTipoColuna.entcObjeto, False, Nothing, "", 0)
-                        Dicionario.AdicionaDicionario(noEvento, tag, "infoProcesso", "", Comp.Utilitarios.Dicionario.EnumDicionario.EnTipoColuna.entcObjeto, False, Nothing, "", 0)
-                        Dicionario.AdicionaDicionario(noEvento, tag, "id", "id", Comp.Utilitarios.Dicionario.EnumDicionario.EnTipoColuna.entcTexto, False, Nothing, "", 0)
+                        Dicionario.AdicionaDicionario(noEvento, tag, "ideEvento", "", Comp.Utilitarios.Dicionario.EnumDicionario.EnTipoColuna.TipoComplexo, False, Nothing, "", 0)
+                        Dicionario.AdicionaDicionario(noEvento, tag, "ideContri", "", Comp.Utilitarios.Dicionario.EnumDicionario.EnTipoColuna.TipoComplexo, False, Nothing, "", 0)
+                        Dicionario.AdicionaDicionario(noEvento, tag, "infoProcesso", "", Comp.Utilitarios.Dicionario.EnumDicionario.EnTipoColuna.TipoComplexo, False, Nothing, "", 0)
+                        Dicionario.AdicionaDicionario(noEvento, tag, "id", "id", Comp.Utilitarios.Dicionario.EnumDicionario.EnTipoColuna.Texto, False, Nothing, "", 0)
                         .TagConcluida(noEvento, tag) = True
                     End If
                     .DefineMetodoConsulta(noEvento, tag, gerConsulta, "PreencherTagContribuinte",
@@ -185,19 +185,19 @@ Namespace EFDREINF.Eventos.Modelo
                         ' Item entry.
                         Select Case EventoReinf.AcaoEvento_evtr
                             Case EnAcaoEvento.Inclusao
-                                .AdicionaDicionario(noComplexo, tag, "Item", "", Comp.Utilitarios.Dicionario.EnumDicionario.EnTipoColuna.entcEscolha,
+                                .AdicionaDicionario(noComplexo, tag, "Item", "", Comp.Utilitarios.Dicionario.EnumDicionario.EnTipoColuna.Choice,
                     False, GetType(CL.ReinfEvtTabProcessoInfoProcessoInclusao), "inclusao", 0)
 
                                 TagInclusao()
 
                             Case EnAcaoEvento.Alteracao
-                                .AdicionaDicionario(noComplexo, tag, "Item", "", Comp.Utilitarios.Dicionario.EnumDicionario.EnTipoColuna.entcEscolha,
+                                .AdicionaDicionario(noComplexo, tag, "Item", "", Comp.Utilitarios.Dicionario.EnumDicionario.EnTipoColuna.Choice,
                             False, GetType(CL.ReinfEvtTabProcessoInfoProcessoAlteracao), "alteracao", 0)
 
                                 TagAlteracao()
 
                             Case EnAcaoEvento.Exclusao
-                                .AdicionaDicionario(noComplexo, tag, "Item", "", Comp.Utilitarios.Dicionario.EnumDicionario.EnTipoColuna.entcEscolha,
+                                .AdicionaDicionario(noComplexo, tag, "Item", "", Comp.Utilitarios.Dicionario.EnumDicionario.EnTipoColuna.Choice,
                             False, GetType(CL.ReinfEvtTabProcessoInfoProcessoExclusao), "exclusao", 0)
 
                                 TagExclusao()
@@ -227,7 +227,7 @@ Namespace EFDREINF.Eventos.Modelo
                     tag = ("ReinfEvtTabProcessoInfoProcessoInclusao")
 
                     If Not (.TagConcluida(noComplexo, tag)) Then
-                        .AdicionaDicionario(noComplexo, tag, "ideProcesso", "", Comp.Utilitarios.Dicionario.EnumDicionario.EnTipoColuna.entcObjeto, False, Nothing, "", 0)
+                        .AdicionaDicionario(noComplexo, tag, "ideProcesso", "", Comp.Utilitarios.Dicionario.EnumDicionario.EnTipoColuna.TipoComplexo, False, Nothing, "", 0)
                         .TagConcluida(noComplexo) = True
                     End If
 
@@ -254,8 +254,8 @@ Namespace EFDREINF.Eventos.Modelo
                     tag = ("ReinfEvtTabProcessoInfoProcessoAlteracao")
 
                     If Not (.TagConcluida(noComplexo, tag)) Then
-                        .AdicionaDicionario(noComplexo, tag, "ideProcesso", "", Comp.Utilitarios.Dicionario.EnumDicionario.EnTipoColuna.entcObjeto, False, Nothing, "", 0)
-                        .AdicionaDicionario(noComplexo, tag, "novaValidade", "", Comp.Utilitarios.Dicionario.EnumDicionario.EnTipoColuna.entcObjeto, False, Nothing, "", 0)
+                        .AdicionaDicionario(noComplexo, tag, "ideProcesso", "", Comp.Utilitarios.Dicionario.EnumDicionario.EnTipoColuna.TipoComplexo, False, Nothing, "", 0)
+                        .AdicionaDicionario(noComplexo, tag, "novaValidade", "", Comp.Utilitarios.Dicionario.EnumDicionario.EnTipoColuna.TipoComplexo, False, Nothing, "", 0)
                         .TagConcluida(noComplexo) = True
                     End If
 
@@ -283,7 +283,7 @@ Namespace EFDREINF.Eventos.Modelo
                     noComplexo = ("exclusao")
                     tag = ("ReinfEvtTabProcessoInfoProcessoExclusao")
                     If Not (.TagConcluida(noComplexo, tag)) Then
-                        .AdicionaDicionario(noComplexo, tag, "ideProcesso", "", Comp.Utilitarios.Dicionario.EnumDicionario.EnTipoColuna.entcObjeto, False, Nothing, "", 0)
+                        .AdicionaDicionario(noComplexo, tag, "ideProcesso", "", Comp.Utilitarios.Dicionario.EnumDicionario.EnTipoColuna.TipoComplexo, False, Nothing, "", 0)
                         .TagConcluida(noComplexo) = True
                     End If
 
@@ -316,15 +316,15 @@ Namespace EFDREINF.Eventos.Modelo
                     If Not (.TagConcluida(noComplexo, tag)) Then
                         ' Column names here must match the select list in
                         ' ConsultarDadosDoProcesso. All five mapped columns are selected there.
-                        .AdicionaDicionario(noComplexo, tag, "tpProc", "TipoProc_proce", Comp.Utilitarios.Dicionario.EnumDicionario.EnTipoColuna.entcDM, False, Nothing, "", 0)
-                        .AdicionaDicionario(noComplexo, tag, "nrProc", "NumProc_proce", Comp.Utilitarios.Dicionario.EnumDicionario.EnTipoColuna.entcTexto, False, Nothing, "", 0)
-                        .AdicionaDicionario(noComplexo, tag, "iniValid", "DataIniValidade_proce", Comp.Utilitarios.Dicionario.EnumDicionario.EnTipoColuna.entcTexto, False, Nothing, "", 0)
-                        .AdicionaDicionario(noComplexo, tag, "fimValid", "DataFimValidade_proce", Comp.Utilitarios.Dicionario.EnumDicionario.EnTipoColuna.entcTexto, False, Nothing, "", 0)
-                        .AdicionaDicionario(noComplexo, tag, "indAutoria", "IndAutoria_proce", Comp.Utilitarios.Dicionario.EnumDicionario.EnTipoColuna.entcDM, False, Nothing, "", 0)
+                        .AdicionaDicionario(noComplexo, tag, "tpProc", "TipoProc_proce", Comp.Utilitarios.Dicionario.EnumDicionario.EnTipoColuna.Byte, False, Nothing, "", 0)
+                        .AdicionaDicionario(noComplexo, tag, "nrProc", "NumProc_proce", Comp.Utilitarios.Dicionario.EnumDicionario.EnTipoColuna.Texto, False, Nothing, "", 0)
+                        .AdicionaDicionario(noComplexo, tag, "iniValid", "DataIniValidade_proce", Comp.Utilitarios.Dicionario.EnumDicionario.EnTipoColuna.Texto, False, Nothing, "", 0)
+                        .AdicionaDicionario(noComplexo, tag, "fimValid", "DataFimValidade_proce", Comp.Utilitarios.Dicionario.EnumDicionario.EnTipoColuna.Texto, False, Nothing, "", 0)
+                        .AdicionaDicionario(noComplexo, tag, "indAutoria", "IndAutoria_proce", Comp.Utilitarios.Dicionario.EnumDicionario.EnTipoColuna.Byte, False, Nothing, "", 0)
                         ' infoSusp is a collection, so one case can list several suspensions.
                         ' dadosProcJud is a single object.
-                        .AdicionaDicionario(noComplexo, tag, "infoSusp", "", Comp.Utilitarios.Dicionario.EnumDicionario.EnTipoColuna.entcColecao, False, Nothing, "", 0)
-                        .AdicionaDicionario(noComplexo, tag, "dadosProcJud", "", Comp.Utilitarios.Dicionario.EnumDicionario.EnTipoColuna.entcObjeto, False, Nothing, "", 0)
+                        .AdicionaDicionario(noComplexo, tag, "infoSusp", "", Comp.Utilitarios.Dicionario.EnumDicionario.EnTipoColuna.Lista, False, Nothing, "", 0)
+                        .AdicionaDicionario(noComplexo, tag, "dadosProcJud", "", Comp.Utilitarios.Dicionario.EnumDicionario.EnTipoColuna.TipoComplexo, False, Nothing, "", 0)
 
                         .TagConcluida(noComplexo) = True
                     End If
@@ -355,8 +355,8 @@ Namespace EFDREINF.Eventos.Modelo
                     If Not (.TagConcluida(noComplexo, tag)) Then
 
 
-                        .AdicionaDicionario(noComplexo, tag, "tpProc", "TipoProc_proce", Comp.Utilitarios.Dicionario.EnumDicionario.EnTipoColuna.entcDM, False, Nothing, "", 0)
-                        .AdicionaDicionario(noComplexo, tag, "nrProc", "NumProc_proce", Comp.Utilitarios.Dicionario.EnumDicionario.EnTipoColuna.entcTexto, False, Nothing, "", 0)
+                        .AdicionaDicionario(noComplexo, tag, "tpProc", "TipoProc_proce", Comp.Utilitarios.Dicionario.EnumDicionario.EnTipoColuna.Byte, False, Nothing, "", 0)
+                        .AdicionaDicionario(noComplexo, tag, "nrProc", "NumProc_proce", Comp.Utilitarios.Dicionario.EnumDicionario.EnTipoColuna.Texto, False, Nothing, "", 0)
 
                         .TagConcluida(noComplexo, tag) = True
                     End If
@@ -389,9 +389,9 @@ Namespace EFDREINF.Eventos.Modelo
 
                         ' Column names are the aliases produced by ConsultarInfoDadosProcJudicial
                         ' (ufVara, codMunic, idVara), not the raw table columns.
-                        .AdicionaDicionario(noComplexo, tag, "ufVara", "ufVara", Comp.Utilitarios.Dicionario.EnumDicionario.EnTipoColuna.entcTexto, False, Nothing, "", 0)
-                        .AdicionaDicionario(noComplexo, tag, "codMunic", "codMunic", Comp.Utilitarios.Dicionario.EnumDicionario.EnTipoColuna.entcTexto, False, Nothing, "", 0)
-                        .AdicionaDicionario(noComplexo, tag, "idVara", "idVara", Comp.Utilitarios.Dicionario.EnumDicionario.EnTipoColuna.entcTexto, False, Nothing, "", 0)
+                        .AdicionaDicionario(noComplexo, tag, "ufVara", "ufVara", Comp.Utilitarios.Dicionario.EnumDicionario.EnTipoColuna.Texto, False, Nothing, "", 0)
+                        .AdicionaDicionario(noComplexo, tag, "codMunic", "codMunic", Comp.Utilitarios.Dicionario.EnumDicionario.EnTipoColuna.Texto, False, Nothing, "", 0)
+                        .AdicionaDicionario(noComplexo, tag, "idVara", "idVara", Comp.Utilitarios.Dicionario.EnumDicionario.EnTipoColuna.Texto, False, Nothing, "", 0)
 
 
                         .TagConcluida(noComplexo, tag) = True
@@ -445,10 +445,10 @@ Namespace EFDREINF.Eventos.Modelo
 
                         ' Column names come straight from ProcessoSuspensao, read through SELECT
                         ' *. dtDecisao is the only date field; the others are passed as text.
-                        .AdicionaDicionario(noComplexo, tag, "codSusp", "Numero_susp", Comp.Utilitarios.Dicionario.EnumDicionario.EnTipoColuna.entcTexto, False, Nothing, "", 0)
-                        .AdicionaDicionario(noComplexo, tag, "indSusp", "IndSuspensao_susp", Comp.Utilitarios.Dicionario.EnumDicionario.EnTipoColuna.entcTexto, False, Nothing, "", 0)
-                        .AdicionaDicionario(noComplexo, tag, "dtDecisao", "DataDecisao_susp", Comp.Utilitarios.Dicionario.EnumDicionario.EnTipoColuna.entcData, False, Nothing, "", 0)
-                        .AdicionaDicionario(noComplexo, tag, "indDeposito", "IndDeposito_susp", Comp.Utilitarios.Dicionario.EnumDicionario.EnTipoColuna.entcTexto, False, Nothing, "", 0)
+                        .AdicionaDicionario(noComplexo, tag, "codSusp", "Numero_susp", Comp.Utilitarios.Dicionario.EnumDicionario.EnTipoColuna.Texto, False, Nothing, "", 0)
+                        .AdicionaDicionario(noComplexo, tag, "indSusp", "IndSuspensao_susp", Comp.Utilitarios.Dicionario.EnumDicionario.EnTipoColuna.Texto, False, Nothing, "", 0)
+                        .AdicionaDicionario(noComplexo, tag, "dtDecisao", "DataDecisao_susp", Comp.Utilitarios.Dicionario.EnumDicionario.EnTipoColuna.Data, False, Nothing, "", 0)
+                        .AdicionaDicionario(noComplexo, tag, "indDeposito", "IndDeposito_susp", Comp.Utilitarios.Dicionario.EnumDicionario.EnTipoColuna.Texto, False, Nothing, "", 0)
 
                         .TagConcluida(noComplexo, tag) = True
                     End If

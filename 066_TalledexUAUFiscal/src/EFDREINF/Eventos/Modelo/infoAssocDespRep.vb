@@ -185,11 +185,11 @@ Namespace EFDREINF.Eventos.Modelo
 
                     If Not .TagConcluida(nomeMetodo) Then
 
-                        .AdicionaDicionario(nomeMetodo, rotulo, "ideEvento", String.Empty, D.EnTipoColuna.EnGrupo)
+                        .AdicionaDicionario(nomeMetodo, rotulo, "ideEvento", String.Empty, D.EnTipoColuna.TipoComplexo)
 
-                        .AdicionaDicionario(nomeMetodo, rotulo, "ideContri", String.Empty, D.EnTipoColuna.EnGrupo)
+                        .AdicionaDicionario(nomeMetodo, rotulo, "ideContri", String.Empty, D.EnTipoColuna.TipoComplexo)
 
-                        .AdicionaDicionario(nomeMetodo, rotulo, "id", "id", D.EnTipoColuna.EnTexto)
+                        .AdicionaDicionario(nomeMetodo, rotulo, "id", "id", D.EnTipoColuna.Texto)
 
                         .TagConcluida(nomeMetodo) = True
 
@@ -224,9 +224,9 @@ Namespace EFDREINF.Eventos.Modelo
                 Dim geraEventosReinf As New GerConsultasEventos
                 With dicionario
                     If Not .TagConcluida(nomeMetodo, rotuloTag) Then
-                        .AdicionaDicionario(nomeMetodo, rotuloTag, "tpInsc", "TipoInsc_emp", D.EnTipoColuna.EnEstPessoa)
-                        .AdicionaDicionario(nomeMetodo, rotuloTag, "nrInsc", "CGC_emp", D.EnTipoColuna.EnTexto)
-                        .AdicionaDicionario(nomeMetodo, rotuloTag, "ideEstab", String.Empty, D.EnTipoColuna.EnGrupo)
+                        .AdicionaDicionario(nomeMetodo, rotuloTag, "tpInsc", "TipoInsc_emp", D.EnTipoColuna.Byte)
+                        .AdicionaDicionario(nomeMetodo, rotuloTag, "nrInsc", "CGC_emp", D.EnTipoColuna.Texto)
+                        .AdicionaDicionario(nomeMetodo, rotuloTag, "ideEstab", String.Empty, D.EnTipoColuna.TipoComplexo)
                         ' The raw CGC_emp value goes through ReinfUtil.RetornarBaseCNPJ before it
                         ' is written to nrInsc.
                         .AdicionaFormatoItemTag(nomeMetodo, rotuloTag, "nrInsc", Nothing, GetType(ReinfUtil), "RetornarBaseCNPJ")
@@ -255,13 +255,13 @@ Namespace EFDREINF.Eventos.Modelo
                     rotuloTag = "ReinfEvtAssocDespRepIdeContriIdeEstab"
                     If Not Me.Dicionario.TagConcluida(nomeMetodo, rotuloTag) Then
 
-                        .AdicionaDicionario(nomeMetodo, rotuloTag, "tpInscEstab", "tpInscEstab", D.EnTipoColuna.EnEstPessoa)
+                        .AdicionaDicionario(nomeMetodo, rotuloTag, "tpInscEstab", "tpInscEstab", D.EnTipoColuna.Byte)
 
-                        .AdicionaDicionario(nomeMetodo, rotuloTag, "nrInscEstab", "nrInscEstab", D.EnTipoColuna.EnTexto)
+                        .AdicionaDicionario(nomeMetodo, rotuloTag, "nrInscEstab", "nrInscEstab", D.EnTipoColuna.Texto)
 
                         ' recursosRep is registered as optional, so an establishment can be
                         ' emitted without it.
-                        .AdicionaDicionario(nomeMetodo, rotuloTag, "recursosRep", String.Empty, D.EnTipoColuna.EnOpcional)
+                        .AdicionaDicionario(nomeMetodo, rotuloTag, "recursosRep", String.Empty, D.EnTipoColuna.Lista)
 
                         .AdicionaFormatoItemTag(nomeMetodo, rotuloTag, "nrInscEstab", Nothing, GetType(ReinfUtil), "FormatarCNPJPadraoREINF")
 
@@ -287,15 +287,15 @@ Namespace EFDREINF.Eventos.Modelo
                     rotuloTag = "ReinfEvtAssocDespRepIdeContriIdeEstabRecursosRep"
                     If Not Me.Dicionario.TagConcluida(nomeMetodo, rotuloTag) Then
 
-                        .AdicionaDicionario(nomeMetodo, rotuloTag, "cnpjAssocDesp", "cnpjAssocDesp", D.EnTipoColuna.EnTexto)
+                        .AdicionaDicionario(nomeMetodo, rotuloTag, "cnpjAssocDesp", "cnpjAssocDesp", D.EnTipoColuna.Texto)
 
-                        .AdicionaDicionario(nomeMetodo, rotuloTag, "vlrTotalRep", "vlrTotalRep", D.EnTipoColuna.EnTexto)
+                        .AdicionaDicionario(nomeMetodo, rotuloTag, "vlrTotalRep", "vlrTotalRep", D.EnTipoColuna.Texto)
 
-                        .AdicionaDicionario(nomeMetodo, rotuloTag, "vlrTotalRet", "vlrTotalRet", D.EnTipoColuna.EnTexto)
+                        .AdicionaDicionario(nomeMetodo, rotuloTag, "vlrTotalRet", "vlrTotalRet", D.EnTipoColuna.Texto)
 
-                        .AdicionaDicionario(nomeMetodo, rotuloTag, "vlrTotalNRet", "vlrTotalNRet", D.EnTipoColuna.EnTexto)
+                        .AdicionaDicionario(nomeMetodo, rotuloTag, "vlrTotalNRet", "vlrTotalNRet", D.EnTipoColuna.Texto)
 
-                        .AdicionaDicionario(nomeMetodo, rotuloTag, "infoRecurso", String.Empty, D.EnTipoColuna.EnOpcional)
+                        .AdicionaDicionario(nomeMetodo, rotuloTag, "infoRecurso", String.Empty, D.EnTipoColuna.Lista)
 
                         ' Values are read as text and then passed through the REINF formatters.
                         ' Removing a formatter sends the raw column value.
@@ -330,15 +330,15 @@ Namespace EFDREINF.Eventos.Modelo
                     rotuloTag = "ReinfEvtAssocDespRepIdeContriIdeEstabRecursosRepInfoRecurso"
                     If Not Me.Dicionario.TagConcluida(nomeMetodo, rotuloTag) Then
 
-                        .AdicionaDicionario(nomeMetodo, rotuloTag, "tpRepasse", "tpRepasse", D.EnTipoColuna.EnTipoRepasse)
+                        .AdicionaDicionario(nomeMetodo, rotuloTag, "tpRepasse", "tpRepasse", D.EnTipoColuna.Texto)
 
-                        .AdicionaDicionario(nomeMetodo, rotuloTag, "descRecurso", "descRecurso", D.EnTipoColuna.EnTexto)
+                        .AdicionaDicionario(nomeMetodo, rotuloTag, "descRecurso", "descRecurso", D.EnTipoColuna.Texto)
 
                         ' Here the tag and column names differ (vlrBruto reads vlrBrutoRec,
                         ' vlrRetApur reads vlrRetApurRec). Both sides must be renamed together.
-                        .AdicionaDicionario(nomeMetodo, rotuloTag, "vlrBruto", "vlrBrutoRec", D.EnTipoColuna.EnTexto)
+                        .AdicionaDicionario(nomeMetodo, rotuloTag, "vlrBruto", "vlrBrutoRec", D.EnTipoColuna.Texto)
 
-                        .AdicionaDicionario(nomeMetodo, rotuloTag, "vlrRetApur", "vlrRetApurRec", D.EnTipoColuna.EnTexto)
+                        .AdicionaDicionario(nomeMetodo, rotuloTag, "vlrRetApur", "vlrRetApurRec", D.EnTipoColuna.Texto)
 
                         .AdicionaFormatoItemTag(nomeMetodo, rotuloTag, "vlrBruto", Nothing, GetType(ReinfUtil), "FormatarValorPadraoREINF")
 
