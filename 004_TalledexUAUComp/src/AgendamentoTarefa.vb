@@ -178,6 +178,7 @@ Public Class Enumeradores
         [PedidoDeCompraDeServico]
         [PedidoDeCompraDeMaterialAprovacao]
         [PedidoDeCompraDeServicoAprovacao]
+        [Obra]
     End Enum
 #End Region
 

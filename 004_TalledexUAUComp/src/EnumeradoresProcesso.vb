@@ -11,6 +11,7 @@ Partial Public Class Enumeradores
     Enum TipoDocumento As Byte
         RelAdm = 30
         FaturaServico = 31
+        MedicaoCompra = 32
     End Enum
 
 End Class

@@ -42,6 +42,7 @@ Public Class GerAlcada
         DescontoDeMultaGeracaoBoletosAvulsos
         DescontoDeJurosPorAtrasoGeracaoBoletosAvulsos
         AprovacaoRequisicaoFaturamentoDireto
+        CapeModificadoAutorizacao
         Todos
     End Enum
 
@@ -57,7 +58,7 @@ Public Class GerAlcada
 
     ''' <summary>
     ''' Entry order must follow EnumTipoAlcada, one entry per type from SolicitacaoPagamento to
-    ''' AprovacaoRequisicaoFaturamentoDireto.
+    ''' CapeModificadoAutorizacao.
     ''' </summary>
     Private vetDescAlcada As String() =
            {"Solicitação de Pagamento", "Transporte",
@@ -81,7 +82,8 @@ Public Class GerAlcada
             "Requisição de compra",
             "Desconto de multa na geração de boletos avulsos",
             "Desconto em juros por atraso na geração de boletos avulsos",
-            "Aprovação de requisição de faturamento direto"}
+            "Aprovação de requisição de faturamento direto",
+            "CAP modificado na autorização"}
 
     Public Function ValidaAlcada(intEmpresa As Integer, obra As String, strLoginUsr As String, tipTipo As EnumTipoAlcada,
                                  dblValorInformado As Double, ByRef dblValorMaximo As Double,

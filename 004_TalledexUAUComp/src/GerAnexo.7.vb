@@ -45,6 +45,9 @@ Partial Public Class GerAnexo
         SelecionadoUsuario = 5
         Manual = 6
         PorLicenca = 7
+        Automatico = 8
+        SeparadorPonto = 9
+        Todos = 10
     End Enum
 
 
@@ -64,6 +67,12 @@ Partial Public Class GerAnexo
         Manutencao = 12
         TituloProcesso = 13
         Automatico = 14
+        Comentario = 15
+        Pessoal = 16
+        Procesamento = 17
+        Vinculado = 18
+        ALT_VENC_PARC = 19
+        GeraAnexoEntregas = 20
     End Enum
 
     Public Enum TipoAtualizacaoAnexo

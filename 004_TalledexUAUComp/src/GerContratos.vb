@@ -159,6 +159,44 @@ Public Class GerContratos
         Return objItensContPl
     End Function
 
+    ''' <summary>
+    ''' The planning links of the contract (ContratoPl rows whose CodCont_ContPl is the contract) with
+    ''' their balance Saldo_ContPL (linked less approved value). A product or planning contract of 0
+    ''' and an empty item, service or input are not filtered.
+    ''' </summary>
+    Public Function ConsultarVinculosContratoComPL(ByVal empresa As Short, ByVal contrato As Integer, Optional ByVal produto As Integer = 0,
+                                                   Optional ByVal contratoPlanejamento As Integer = 0, Optional ByVal item As String = "",
+                                                   Optional ByVal servico As String = "", Optional ByVal insumo As String = "") As ContratoPl
+        Dim objContratoPl As New ContratoPl
+        Dim params As New System.Collections.Specialized.ListDictionary
+        Dim sql As String = "SELECT ContratoPl.*, COALESCE(ValorVinc_ContPl, 0) - COALESCE(ValorAprov_ContPl, 0) AS Saldo_ContPL FROM ContratoPl " &
+                            "WHERE Empresa_ContPl = @Empresa_ContPl AND CodCont_ContPl = @CodCont_ContPl"
+        params.Add(ContratoPl.Parameters.Empresa_ContPl, empresa)
+        params.Add(ContratoPl.Parameters.CodCont_ContPl, contrato)
+        If produto <> 0 Then
+            sql &= " AND Produto_ContPl = @Produto_ContPl"
+            params.Add(ContratoPl.Parameters.Produto_ContPl, produto)
+        End If
+        If contratoPlanejamento <> 0 Then
+            sql &= " AND Contrato_ContPl = @Contrato_ContPl"
+            params.Add(ContratoPl.Parameters.Contrato_ContPl, contratoPlanejamento)
+        End If
+        If item <> "" Then
+            sql &= " AND Item_ContPl = @Item_ContPl"
+            params.Add(ContratoPl.Parameters.Item_ContPl, item)
+        End If
+        If servico <> "" Then
+            sql &= " AND Serv_ContPl = @Serv_ContPl"
+            params.Add(ContratoPl.Parameters.Serv_ContPl, servico)
+        End If
+        If insumo <> "" Then
+            sql &= " AND Ins_ContPl = @Ins_ContPl"
+            params.Add(ContratoPl.Parameters.Ins_ContPl, insumo)
+        End If
+        objContratoPl.LoadFromSql(sql, params)
+        Return objContratoPl
+    End Function
+
     Public Function ConsultarContratoPlPorChave(ByVal empresa As Short, ByVal obra As String, ByVal numContrato As Integer, ByVal produto As Integer,
                                                 ByVal contratoPl As Integer, ByVal item As String, ByVal servico As String, ByVal insumo As String) As ContratoPl
         Dim objContratoPl As New ContratoPl
@@ -201,6 +239,89 @@ Public Class GerContratos
         Dim objAdContSi As New AdContSi
         objAdContSi.Delete(adContSi)
     End Sub
+
+    ''' <summary>
+    ''' The advance items (AdContSi) that the process pays, of every contract.
+    ''' </summary>
+    Public Function ConsultarAdContSiPorProcesso(ByVal empresa As Short, ByVal obra As String, ByVal processo As Integer) As AdContSi
+        Dim objAdContSi As New AdContSi
+        With objAdContSi.Where
+            .Empresa_AdSi.Value = empresa
+            .Obra_AdSi.Value = obra
+            .NumProc_AdSi.Value = processo
+        End With
+        objAdContSi.Query.Load("AND")
+        Return objAdContSi
+    End Function
+
+    ''' <summary>
+    ''' The item links (AdContSi) of one advance of the contract in the work.
+    ''' </summary>
+    Public Function ConsultarAdContSi(ByVal empresa As Short, ByVal obra As String, ByVal contrato As Integer, ByVal numAdiantamento As Integer) As AdContSi
+        Dim objAdContSi As New AdContSi
+        With objAdContSi.Where
+            .Empresa_AdSi.Value = empresa
+            .Obra_AdSi.Value = obra
+            .NumContrato_AdSi.Value = contrato
+            .NumAd_AdSi.Value = numAdiantamento
+        End With
+        objAdContSi.Query.Load("AND")
+        Return objAdContSi
+    End Function
+
+    ''' <summary>
+    ''' The item links (AdContSi) of one advance of the contract, whatever the work.
+    ''' </summary>
+    Public Function ConsultarAdContSiPorChaveNumAd(ByVal empresa As Short, ByVal contrato As Integer, ByVal numAdiantamento As Integer) As AdContSi
+        Dim objAdContSi As New AdContSi
+        With objAdContSi.Where
+            .Empresa_AdSi.Value = empresa
+            .NumContrato_AdSi.Value = contrato
+            .NumAd_AdSi.Value = numAdiantamento
+        End With
+        objAdContSi.Query.Load("AND")
+        Return objAdContSi
+    End Function
+
+    ''' <summary>
+    ''' The item links (AdContSi) of the contract that the process pays.
+    ''' </summary>
+    Public Function ConsultarAdContSiPorContratoEProcesso(ByVal empresa As Short, ByVal obra As String, ByVal contrato As Integer, ByVal processo As Integer) As AdContSi
+        Dim objAdContSi As New AdContSi
+        With objAdContSi.Where
+            .Empresa_AdSi.Value = empresa
+            .Obra_AdSi.Value = obra
+            .NumContrato_AdSi.Value = contrato
+            .NumProc_AdSi.Value = processo
+        End With
+        objAdContSi.Query.Load("AND")
+        Return objAdContSi
+    End Function
+
+    ''' <summary>
+    ''' The measurement links (AdContSiMed) of one advance in one measurement of the contract.
+    ''' </summary>
+    Public Function ConsultarAdContSiMedPorAdiantNaMedicao(ByVal empresa As Short, ByVal contrato As Integer, ByVal medicao As Integer, ByVal numAdiantamento As Integer) As AdContSiMed
+        Dim objAdContSiMed As New AdContSiMed
+        With objAdContSiMed.Where
+            .Empresa_AdSiMed.Value = empresa
+            .Contrato_AdSiMed.Value = contrato
+            .CodMed_AdSiMed.Value = medicao
+            .NumAdiantVinc_AdSiMed.Value = numAdiantamento
+        End With
+        objAdContSiMed.Query.Load("AND")
+        Return objAdContSiMed
+    End Function
+
+    ''' <summary>
+    ''' The measurement links (AdContSiMed) of one advance item (AdContSi by its Num_AdSi).
+    ''' </summary>
+    Public Function ConsultarAdContSiMedPorNumero(ByVal numAdContSi As Integer) As AdContSiMed
+        Dim objAdContSiMed As New AdContSiMed
+        objAdContSiMed.Where.NumAdContSi_AdSiMed.Value = numAdContSi
+        objAdContSiMed.Query.Load("AND")
+        Return objAdContSiMed
+    End Function
 
     ''' <summary>
     ''' The advance items of the process that stand for the given input of the process.
@@ -263,6 +384,39 @@ Public Class GerContratos
         objVinc.LoadFromSql("SELECT COALESCE(SUM(Valor_AdMed), 0) AS Total FROM VincAdiantMedicao " &
                             "WHERE Empresa_AdMed = @Empresa_AdMed AND Contrato_AdMed = @Contrato_AdMed AND NumAdiant_AdMed = @NumAdiant_AdMed", params)
         Return CDbl(objVinc.GetColumn("Total"))
+    End Function
+
+    ''' <summary>
+    ''' The pending rows (SiPend) of one planned service input, every month, earliest first.
+    ''' </summary>
+    Public Function ConsultarSiPendPorSI(ByVal empresa As Short, ByVal obra As String, ByVal contrato As Integer, ByVal produto As Integer,
+                                         ByVal item As String, ByVal servico As String, ByVal insumo As String) As SiPend
+        Dim objSiPend As New SiPend
+        With objSiPend.Where
+            .Empresa_si.Value = empresa
+            .Obra_si.Value = obra
+            .Contrato_si.Value = contrato
+            .Prod_si.Value = produto
+            .Item_si.Value = item
+            .Comp_si.Value = servico
+            .Ins_si.Value = insumo
+        End With
+        objSiPend.Query.AddOrderBy(SiPend.ColumnNames.PlMes_si, WhereParameter.Dir.ASC)
+        objSiPend.Query.Load("AND")
+        Return objSiPend
+    End Function
+
+    ''' <summary>
+    ''' The highest advance number of the contract, 0 when it has none.
+    ''' </summary>
+    Public Function RetornaUltNumAdiant(ByVal empresa As Short, ByVal contrato As Integer) As Integer
+        Dim objAdiant As New AdiantamentoContrato
+        Dim params As New System.Collections.Specialized.ListDictionary
+        params.Add(AdiantamentoContrato.Parameters.Empresa_AdCont, empresa)
+        params.Add(AdiantamentoContrato.Parameters.Contrato_AdCont, contrato)
+        objAdiant.LoadFromSql("SELECT COALESCE(MAX(Num_AdCont), 0) AS UltNum FROM AdiantamentoContrato " &
+                              "WHERE Empresa_AdCont = @Empresa_AdCont AND Contrato_AdCont = @Contrato_AdCont", params)
+        Return CInt(objAdiant.GetColumn("UltNum"))
     End Function
 
     ''' <summary>

@@ -16,6 +16,22 @@ Public Class GerMedicao
     End Function
 
     ''' <summary>
+    ''' True when the contract has no measurement numbered above the given one.
+    ''' </summary>
+    Public Function VerificaUltimaMedicaoContrato(ByVal empresa As Short, ByVal contrato As Integer, ByVal medicao As Integer) As Boolean
+        Dim objMedicoes As New Medicoes
+        With objMedicoes.Where
+            .Empresa_med.Value = empresa
+            .Contrato_med.Value = contrato
+            .Cod_med.Value = medicao
+            .Cod_med.Operator = WhereParameter.Operand.GreaterThan
+        End With
+        objMedicoes.Query.AddResultColumn(Medicoes.ColumnNames.Cod_med)
+        objMedicoes.Query.Load("AND")
+        Return objMedicoes.RowCount = 0
+    End Function
+
+    ''' <summary>
     ''' The approvals recorded for the measurement.
     ''' </summary>
     Public Function ConsultaAprovacaoMedicao(ByVal empresa As Short, ByVal contrato As Integer, ByVal medicao As Integer) As AprovacaoMedicao

@@ -114,6 +114,203 @@ Public Class GerPlanejamento
     End Function
 
     ''' <summary>
+    ''' The CompIns row of the planned input, loaded by its key; no row when it is not planned.
+    ''' </summary>
+    Public Function ConsultarCompIns(ByVal empresa As Integer, ByVal obra As String, ByVal mes As Date, ByVal servico As String, ByVal item As String,
+                                     ByVal contrato As Integer, ByVal produto As Integer, ByVal insumo As String) As Repositorio.CompIns
+        Dim oCompIns As New Repositorio.CompIns
+        Try
+            oCompIns.LoadByPrimaryKey(servico, contrato, CShort(empresa), insumo, item, mes, obra, produto)
+            Return oCompIns
+        Catch ex As Exception
+            Throw
+        End Try
+    End Function
+
+    ''' <summary>
+    ''' The CompIns row of the planned input by its key; with somenteComCoeficiente only when its
+    ''' coefficient is above zero. No row otherwise.
+    ''' </summary>
+    Public Function ConsultarCompinsPorChave(ByVal empresa As Integer, ByVal obra As String, ByVal mes As Date, ByVal servico As String, ByVal item As String,
+                                             ByVal contrato As Integer, ByVal produto As Integer, ByVal insumo As String,
+                                             ByVal somenteComCoeficiente As Boolean) As Repositorio.CompIns
+        Dim oCompIns As New Repositorio.CompIns
+        Try
+            With oCompIns.Where
+                .Empresa_cins.Value = empresa
+                .Obra_cins.Value = obra
+                .Mes_cins.Value = mes
+                .Comp_cins.Value = servico
+                .Item_cins.Value = item
+                .Contrato_cins.Value = contrato
+                .Prod_cins.Value = produto
+                .Ins_cins.Value = insumo
+                If somenteComCoeficiente Then
+                    .Coef_cins.Value = 0
+                    .Coef_cins.Operator = WhereParameter.Operand.GreaterThan
+                End If
+            End With
+            oCompIns.Query.Load("AND")
+            Return oCompIns
+        Catch ex As Exception
+            Throw
+        End Try
+    End Function
+
+    ''' <summary>
+    ''' The planned product of the work for the contract (PlanProd); no row when there is none.
+    ''' </summary>
+    Public Function ConsultarPlanProd(ByVal empresa As Integer, ByVal obra As String, ByVal produto As Integer, ByVal contrato As Integer) As Repositorio.PlanProd
+        Dim oPlanProd As New Repositorio.PlanProd
+        Try
+            With oPlanProd.Where
+                .Empresa_ppl.Value = empresa
+                .Obra_ppl.Value = obra
+                .Prod_ppl.Value = produto
+                .Contrato_ppl.Value = contrato
+            End With
+            oPlanProd.Query.Load("AND")
+            Return oPlanProd
+        Catch ex As Exception
+            Throw
+        End Try
+    End Function
+
+    ''' <summary>
+    ''' The planned service of the month (PlanServ), loaded by its key; no row when there is none.
+    ''' </summary>
+    Public Function ConsultarPlanServPorChave(ByVal empresa As Integer, ByVal obra As String, ByVal contrato As Integer, ByVal produto As Integer,
+                                              ByVal item As String, ByVal mes As Date, ByVal servico As String) As Repositorio.PlanServ
+        Dim oPlanServ As New Repositorio.PlanServ
+        Try
+            oPlanServ.LoadByPrimaryKey(contrato, CShort(empresa), item, mes, obra, produto, servico)
+            Return oPlanServ
+        Catch ex As Exception
+            Throw
+        End Try
+    End Function
+
+    ''' <summary>
+    ''' The planned products (PlanProd) of the work for the contract whose period (Dini_ppl to
+    ''' Dfim_ppl) holds the month; no row when none does.
+    ''' </summary>
+    Public Function ConsultarPlanProdPorPeriodo(ByVal empresa As Integer, ByVal obra As String, ByVal produto As Integer, ByVal contrato As Integer,
+                                                ByVal mes As Date) As Repositorio.PlanProd
+        Dim oPlanProd As New Repositorio.PlanProd
+        Try
+            With oPlanProd.Where
+                .Empresa_ppl.Value = empresa
+                .Obra_ppl.Value = obra
+                .Prod_ppl.Value = produto
+                .Contrato_ppl.Value = contrato
+                .Dini_ppl.Value = mes
+                .Dini_ppl.Operator = WhereParameter.Operand.LessThanOrEqual
+                .Dfim_ppl.Value = mes
+                .Dfim_ppl.Operator = WhereParameter.Operand.GreaterThanOrEqual
+            End With
+            oPlanProd.Query.Load("AND")
+            Return oPlanProd
+        Catch ex As Exception
+            Throw
+        End Try
+    End Function
+
+    ''' <summary>
+    ''' Every planned service (PlanServ) of the work, all months.
+    ''' </summary>
+    Public Function ConsultarPlanServPorEmpresaEObra(ByVal empresa As Integer, ByVal obra As String) As Repositorio.PlanServ
+        Dim oPlanServ As New Repositorio.PlanServ
+        Try
+            With oPlanServ.Where
+                .Empresa_pls.Value = empresa
+                .Obra_pls.Value = obra
+            End With
+            oPlanServ.Query.Load("AND")
+            Return oPlanServ
+        Catch ex As Exception
+            Throw
+        End Try
+    End Function
+
+    ''' <summary>
+    ''' The planned services (PlanServ) of the work in the month.
+    ''' </summary>
+    Public Function ConsultarPlanServPorEmpresaObraMes(ByVal empresa As Integer, ByVal obra As String, ByVal mes As Date) As Repositorio.PlanServ
+        Dim oPlanServ As New Repositorio.PlanServ
+        Try
+            With oPlanServ.Where
+                .Empresa_pls.Value = empresa
+                .Obra_pls.Value = obra
+                .Mes_pls.Value = mes
+            End With
+            oPlanServ.Query.Load("AND")
+            Return oPlanServ
+        Catch ex As Exception
+            Throw
+        End Try
+    End Function
+
+    ''' <summary>
+    ''' The planned services (PlanServ) of the product and contract of the work; an empty month
+    ''' takes every month.
+    ''' </summary>
+    Public Function ConsultarPlanServPorEmpresaObraProduto(ByVal empresa As Integer, ByVal obra As String, ByVal produto As Integer, ByVal contrato As Integer,
+                                                           ByVal mes As String) As Repositorio.PlanServ
+        Dim oPlanServ As New Repositorio.PlanServ
+        Try
+            With oPlanServ.Where
+                .Empresa_pls.Value = empresa
+                .Obra_pls.Value = obra
+                .Prod_pls.Value = produto
+                .Contrato_pls.Value = contrato
+                If Not String.IsNullOrEmpty(mes) Then .Mes_pls.Value = CDate(mes)
+            End With
+            oPlanServ.Query.Load("AND")
+            Return oPlanServ
+        Catch ex As Exception
+            Throw
+        End Try
+    End Function
+
+    ''' <summary>
+    ''' The planned inputs (CompIns) of the product and contract of the work in the month, each with
+    ''' the kind and charge flag of the input (Insumos.Tipo_ins, Encargo_ins), the quantity of its
+    ''' service in the month (PlanServ.Qdade_pls) and the equivalent product of the service
+    ''' (PlanTotal.ProdEq_plt).
+    ''' </summary>
+    Public Function ConsultarCompinsPorEmpresaObraProduto(ByVal empresa As Integer, ByVal obra As String, ByVal produto As Integer, ByVal contrato As Integer,
+                                                          ByVal mes As String) As Repositorio.CompIns
+        Dim oCompIns As New Repositorio.CompIns
+        Dim parametros As New System.Collections.Specialized.ListDictionary
+        Dim strSQL As New System.Text.StringBuilder
+        Try
+            With parametros
+                .Add(Repositorio.CompIns.Parameters.Empresa_cins, empresa)
+                .Add(Repositorio.CompIns.Parameters.Obra_cins, obra)
+                .Add(Repositorio.CompIns.Parameters.Prod_cins, produto)
+                .Add(Repositorio.CompIns.Parameters.Contrato_cins, contrato)
+                .Add(Repositorio.CompIns.Parameters.Mes_cins, CDate(mes))
+            End With
+            With strSQL
+                .Append("SELECT CompIns.*, Insumos.Tipo_ins, Insumos.Encargo_ins, PlanServ.Qdade_pls, PlanTotal.ProdEq_plt ")
+                .Append("FROM CompIns ")
+                .Append("INNER JOIN Insumos ON Empresa_ins = Empresa_cins AND Obra_ins = Obra_cins AND Cod_ins = Ins_cins ")
+                .Append("INNER JOIN PlanServ ON Empresa_pls = Empresa_cins AND Obra_pls = Obra_cins AND Prod_pls = Prod_cins AND Contrato_pls = Contrato_cins ")
+                .Append("AND Item_pls = Item_cins AND Serv_pls = Comp_cins AND Mes_pls = Mes_cins ")
+                .Append("INNER JOIN PlanTotal ON Empresa_plt = Empresa_cins AND Obra_plt = Obra_cins AND Prod_plt = Prod_cins AND Contrato_plt = Contrato_cins ")
+                .Append("AND Item_plt = Item_cins AND Serv_plt = Comp_cins ")
+                .AppendFormat("WHERE Empresa_cins = {0} AND Obra_cins = {1} ", Repositorio.CompIns.Parameters.Empresa_cins.Name, Repositorio.CompIns.Parameters.Obra_cins.Name)
+                .AppendFormat("AND Prod_cins = {0} AND Contrato_cins = {1} ", Repositorio.CompIns.Parameters.Prod_cins.Name, Repositorio.CompIns.Parameters.Contrato_cins.Name)
+                .AppendFormat("AND Mes_cins = {0}", Repositorio.CompIns.Parameters.Mes_cins.Name)
+            End With
+            oCompIns.LoadFromSql(strSQL.ToString, parametros)
+            Return oCompIns
+        Catch ex As Exception
+            Throw
+        End Try
+    End Function
+
+    ''' <summary>
     ''' The input of the work in the month, loaded by the InsumoMes key (CodIns_insm, Empresa_insm,
     ''' Mes_insm, Obra_insm); no row when the input is not planned in that month.
     ''' </summary>

@@ -43,6 +43,36 @@ Partial Public Class GerProcessoPagamento
 #End Region
 
     ''' <summary>
+    ''' Saves the delivery-date history rows of the process items, each stamped with the process
+    ''' number and with the user and time of the change. Success means the message stayed empty.
+    ''' </summary>
+    Public Function AtualizarHistoricoDTEntregaDoItemDoProcesso(ByVal listaHistorico As List(Of HistoricoDtEntregaInfo), ByVal numProc As Integer,
+                                                                ByVal usuario As String) As ResultadoExecucao
+        Dim resultado As New ResultadoExecucao
+        Dim entidade As New HistoricoDtEntrega
+
+        Try
+            resultado.Sucesso = True
+
+            If numProc > 0 Then
+                For Each historicoInfo As HistoricoDtEntregaInfo In listaHistorico
+                    historicoInfo.NumProc_HDt = numProc
+                    historicoInfo.UsrAlt_HDt = usuario
+                    historicoInfo.DataAlt_HDt = Now
+                    entidade.Insert(historicoInfo)
+                Next
+            Else
+                resultado.Mensagem = $"O processo {numProc.ToString()} Não foi encontrado!"
+            End If
+
+            resultado.Sucesso = (resultado.Mensagem.Trim() = "")
+            Return resultado
+        Catch ex As Exception
+            Throw
+        End Try
+    End Function
+
+    ''' <summary>
     ''' Sucesso becomes True only after Insert returns; a failure surfaces as an exception, not as
     ''' Sucesso = False.
     ''' </summary>

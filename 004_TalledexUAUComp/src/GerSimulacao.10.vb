@@ -301,4 +301,13 @@ Partial Public Class GerSimulacao
 
 #End Region
 
+    ''' <summary>
+    ''' The comment text that records a change of the due date of a confirmed installment.
+    ''' </summary>
+    Public Function MontarComentarioAlteracaoDtPagamentoParcela(ByVal codFornecedor As Integer, ByVal parcela As Integer, ByVal numEntrega As Integer,
+                                                                ByVal dataAnterior As Date, ByVal dataNova As Date) As String
+        Return String.Format("Data de vencimento da parcela {0} da entrega {1} do fornecedor {2} alterada de {3} para {4}.",
+                             parcela, numEntrega, codFornecedor, dataAnterior.ToString("dd/MM/yyyy"), dataNova.ToString("dd/MM/yyyy"))
+    End Function
+
 End Class

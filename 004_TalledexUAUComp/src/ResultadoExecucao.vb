@@ -9,6 +9,9 @@ Public Class ResultadoExecucao
   Public Enum TipoMensagemResultadoExecucao
     Informativa
     Confirmacao
+    Alerta
+    Sucesso
+    Erro
   End Enum
 
   ''' <summary>Status_Proc of a measurement's installment link (ParcProcMedicao), as the process installment's StatusParc_proc it follows.</summary>

@@ -652,7 +652,7 @@ Partial Public Class GerAcompEntrega
 
                         'Cria o novo comentário no processo
                         genAnexo.InserirComentario(GerAnexo.TipoComentario.GeraAnexoEntregas, chaveProcessoEmpresa, sql.ToString, Now, quemConfNovo, empresa)
-                        genAnexo.AtualizarVinculos(GerAnexo.TipoAnexo.Processo, chaveProcessoEmpresa, empresa, True)
+                        genAnexo.AtualizarVinculos(GerAnexo.TipoAnexo.Comentario, chaveProcessoEmpresa, empresa, True)
 
                         dtProc.MoveNext()
                     End While

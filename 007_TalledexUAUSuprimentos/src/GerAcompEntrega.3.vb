@@ -105,7 +105,7 @@ Partial Public Class GerAcompEntrega
 
             mensagem = "Acompanhamento utilizou-se de dados pré-informados(pré-entrega)" & vbCrLf & String.Format("Número da pré-entrega: {0}", preEntrega.Num_pae) & vbCrLf & String.Format("Status de utilização: {0}", If(finalizouAcompanhamento, "Confirmada (utilizada na íntegra)", "Não utilizada (Alguns dados alterados no momento do acompanhamento)"))
             gerenciadorAnexo.InserirComentario(GerAnexo.TipoComentario.Procesamento, UCase("PROCESSO " & processo & "-" & obra), mensagem, Now, UAUInfra.ContextoSeguranca.UsuarioUAU, empresa, Nothing, GerAnexo.TipoSelecaoComentario.SeparadorPonto, Nothing)
-            gerenciadorAnexo.AtualizarVinculos(GerAnexo.TipoAnexo.Processo, UCase("PROCESSO " & processo & "-" & obra), empresa.ToString, True)
+            gerenciadorAnexo.AtualizarVinculos(GerAnexo.TipoAnexo.Comentario, UCase("PROCESSO " & processo & "-" & obra), empresa.ToString, True)
         Catch ex As Exception
             Throw
         End Try

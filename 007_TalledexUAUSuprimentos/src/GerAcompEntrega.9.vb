@@ -383,7 +383,7 @@ Partial Public Class GerAcompEntrega
             gerenciadorAnexo = New Comp.GerAnexo
             ' The key is upper-cased here, while the copy above uses the site code as passed.
             gerenciadorAnexo.InserirComentario(Comp.GerAnexo.TipoComentario.Automatico, UCase(String.Concat("PROCESSO ", lngProcNovo, "-", strObra)), strComentarioProcesso, Now, strUsuario, lngEmpresa, Nothing, Comp.GerAnexo.TipoSelecaoComentario.Manual, Nothing)
-            gerenciadorAnexo.AtualizarVinculos(Comp.GerAnexo.TipoAnexo.Processo, UCase(String.Concat("PROCESSO ", lngProcNovo, "-", strObra)), lngEmpresa, True)
+            gerenciadorAnexo.AtualizarVinculos(Comp.GerAnexo.TipoAnexo.Comentario, UCase(String.Concat("PROCESSO ", lngProcNovo, "-", strObra)), lngEmpresa, True)
 
         Catch ex As Exception
             Throw

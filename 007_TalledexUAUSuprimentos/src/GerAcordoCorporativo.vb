@@ -641,7 +641,7 @@ String.Format("SELECT Cod_ins
 
                 gerenciadorAnexo.InserirComentario(GerAnexo.TipoComentario.Comentario, chave, conteudoAnexo, Date.Now(), usuario, 0, Nothing)
                 ' Runs after the insert so the attachment marker reflects the new comment.
-                gerenciadorAnexo.AtualizarVinculos(GerAnexo.TipoAnexo.Lista, chave)
+                gerenciadorAnexo.AtualizarVinculos(GerAnexo.TipoAnexo.Comentario, chave)
             End If
         Catch ex As Exception
             Throw ex
@@ -684,7 +684,7 @@ String.Format("SELECT Cod_ins
             textoComentario.AppendLine(String.Format("Objeto: {0}", acordoCorp.Objeto_ac))
 
             gerenciadorAnexo.InserirComentario(GerAnexo.TipoComentario.Comentario, chave, textoComentario.ToString(), Date.Now(), usuario, 0, Nothing)
-            gerenciadorAnexo.AtualizarVinculos(GerAnexo.TipoAnexo.Lista, chave)
+            gerenciadorAnexo.AtualizarVinculos(GerAnexo.TipoAnexo.Comentario, chave)
 
             ' The link is removed only after the comment has been queued.
             acordoListaPreco.Delete(acordoListaPreco.GetInfoData)
@@ -1977,7 +1977,7 @@ String.Format("SELECT Cod_ins
                 ' The comment key is "Insumo " or "CompGeral " followed by the code, depending on
                 ' the item type.
                 _comandosSQL.AdicionarComando(gerenciadorAnexo.GerarSqlInserirComentario(UAUInfra.ContextoSeguranca.UsuarioUAU, 0, GerAnexo.TipoComentario.Comentario, $"{If(tipo = EnumTipoItemAcordoCorporativo.Insumo, "Insumo ", "CompGeral ")}{codigo}", textoComentario))
-                _comandosSQL.AdicionarComando(gerenciadorAnexo.MontarOuExecutarSqlParaAtualizacaoDoCampoAnexo(GerAnexo.TipoAnexo.Lista, $"{If(tipo = EnumTipoItemAcordoCorporativo.Insumo, "Insumo ", "CompGeral ")}{codigo}", ""))
+                _comandosSQL.AdicionarComando(gerenciadorAnexo.MontarOuExecutarSqlParaAtualizacaoDoCampoAnexo(GerAnexo.TipoAnexo.Comentario, $"{If(tipo = EnumTipoItemAcordoCorporativo.Insumo, "Insumo ", "CompGeral ")}{codigo}", ""))
             End If
             ' When blnExecutarComando is False, the comment commands stay queued in _comandosSQL
             ' for a later ExecutarComandos.

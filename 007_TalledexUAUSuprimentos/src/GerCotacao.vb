@@ -117,7 +117,7 @@ Public Class GerCotacao : Implements IOtimizadorMelhorCompra
                                                                             parcCot.Empresa_parc, Comp.GerAnexo.TipoComentario.ALT_VENC_PARC, String.Format("SIMULACOESCONF {0}-{1}-{2}", listaParcelas(indice).ObraCot_parc, numCotacao, simulacao),
                                                                             comSimulacao.MontarComentarioAlteracaoDtPagamentoParcela(parcCot.CodForn_parc, parcCot.Parcela_parc, parcCot.NumEnt_parc, listaParcelas(indice).Dtvenc_parc, parcCot.Dtvenc_parc)))
 
-                                    Call sqlNoQuery.AdicionarComando(compAnexos.MontarOuExecutarSqlParaAtualizacaoDoCampoAnexo(Comp.GerAnexo.TipoAnexo.SimulacoesConfirmadas,
+                                    Call sqlNoQuery.AdicionarComando(compAnexos.MontarOuExecutarSqlParaAtualizacaoDoCampoAnexo(Comp.GerAnexo.TipoAnexo.Comentario,
                                                                             String.Format("SIMULACOESCONF {0}-{1}-{2}", listaParcelas(indice).ObraCot_parc, numCotacao, simulacao),
                                                                             parcCot.Empresa_parc, Comp.GerAnexo.TipoAtualizacaoAnexo.ComandoSQL))
                                     srtGeraInsertParcela = True

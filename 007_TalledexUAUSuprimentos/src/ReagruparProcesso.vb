@@ -1033,7 +1033,7 @@ Public Class ReagruparProcesso
 
             'Atualiza Vinculos
             'Aqui não deve ser atualizado o vinculo de acomptarefa.
-            GerAnexo.AtualizarVinculos(GerAnexo.TipoAnexo.Processo, "PROCESSO " & novoProcesso & "-" & obra, empresa)
+            GerAnexo.AtualizarVinculos(GerAnexo.TipoAnexo.Comentario, "PROCESSO " & novoProcesso & "-" & obra, empresa)
             GerAnexo.AtualizarVinculos(GerAnexo.TipoAnexo.Pendencia, "PROCESSO " & novoProcesso & "-" & obra, empresa)
             GerAnexo.AtualizarVinculos(GerAnexo.TipoAnexo.Comentario, "PROCESSO " & novoProcesso & "-" & obra, empresa)
 
@@ -1070,7 +1070,7 @@ Public Class ReagruparProcesso
             GerAnexo.InserirComentario(Comp.GerAnexo.TipoComentario.Processo, "PROCESSO " & novoProcesso & "-" & obra, mensagem,
                                        Now, NumDocPrincipal, empresa, Nothing, GerAnexo.TipoSelecaoComentario.Automática, Nothing)
 
-            GerAnexo.AtualizarVinculos(GerAnexo.TipoAnexo.Processo, "PROCESSO " & novoProcesso & "-" & obra, empresa, True)
+            GerAnexo.AtualizarVinculos(GerAnexo.TipoAnexo.Comentario, "PROCESSO " & novoProcesso & "-" & obra, empresa, True)
 
             resultado.Sucesso = True
             Return resultado

@@ -87,6 +87,10 @@ Partial Public Class ApropriacaoDataPagamento
                 Return _desconto
             End Get
         End Property
+        ' Predicate for FindIndex: the parcela of the same month.
+        Public Function mesIgual(outra As parcela) As Boolean
+            Return outra.mes = _mes
+        End Function
     End Class
 
     Public Class DescontoProc

@@ -46,11 +46,11 @@ Partial Public Class ApropriacaoDataPagamento
 
                ' The origin keeps its discount or surcharge only if that month's total is
                ' non-zero. Otherwise the field is cleared before saving.
-               Dim valorDescontoOuAcrescimo As ValorDescontoEAcrescimoDasSIsPorMes = _valoresDescontoNasSIsSemRegistroDescontoPorMes.Find(Function(vdda) vdda.mesAno = itemProcSIInfo_origem.PLMes_itsi)
+               Dim valorDescontoOuAcrescimo As ValorDescontoEAcrescimoDasSIsPorMes = _valoresDescontoNasSIsSemRegistroDescontoPorMes.Find(Function(vdda) vdda.mes = itemProcSIInfo_origem.PLMes_itsi)
                If valorDescontoOuAcrescimo.valorDesconto = 0 Then
                   itemProcSIInfo_origem.ValDesconto_itsi = 0
                End If
-               valorDescontoOuAcrescimo = _valoresDescontoNasSIsSemRegistroDescontoPorMes.Find(Function(vdda) vdda.mesAno = itemProcSIInfo_origem.PLMes_itsi)
+               valorDescontoOuAcrescimo = _valoresDescontoNasSIsSemRegistroDescontoPorMes.Find(Function(vdda) vdda.mes = itemProcSIInfo_origem.PLMes_itsi)
                If valorDescontoOuAcrescimo.valorAcrescimo = 0 Then
                   itemProcSIInfo_origem.ValAcrescimo_itsi = 0
                End If
@@ -148,9 +148,9 @@ Partial Public Class ApropriacaoDataPagamento
                ' value keeps it. Otherwise the stored value is added on.
                If (origemManut = False) Or (itemProcSIInfo_destino.ValParcelaExcluida_itsi = 0) Then
                   itemProcSIInfo_destino.ValParcelaExcluida_itsi += Comp.MetodosGerais.Dec(listaItemProcSIInfoOrigem(x).ValParcelaExcluida_itsi)
-                  Dim valorDescontoOuAcrescimo As ValorDescontoEAcrescimoDasSIsPorMes = _valoresDescontoNasSIsSemRegistroDescontoPorMes.Find(Function(vdda) vdda.mesAno = itemProcSIInfo_destino.PLMes_itsi)
+                  Dim valorDescontoOuAcrescimo As ValorDescontoEAcrescimoDasSIsPorMes = _valoresDescontoNasSIsSemRegistroDescontoPorMes.Find(Function(vdda) vdda.mes = itemProcSIInfo_destino.PLMes_itsi)
                   If valorDescontoOuAcrescimo.valorDesconto <> 0 Then itemProcSIInfo_destino.ValDesconto_itsi = Comp.MetodosGerais.Dec(listaItemProcSIInfoOrigem(x).ValDesconto_itsi)
-                  valorDescontoOuAcrescimo = _valoresDescontoNasSIsSemRegistroDescontoPorMes.Find(Function(vdda) vdda.mesAno = itemProcSIInfo_destino.PLMes_itsi)
+                  valorDescontoOuAcrescimo = _valoresDescontoNasSIsSemRegistroDescontoPorMes.Find(Function(vdda) vdda.mes = itemProcSIInfo_destino.PLMes_itsi)
                   If valorDescontoOuAcrescimo.valorAcrescimo <> 0 Then itemProcSIInfo_destino.ValAcrescimo_itsi = Comp.MetodosGerais.Dec(listaItemProcSIInfoOrigem(x).ValAcrescimo_itsi)
                End If
                If calcularCustoTransfFechMes = True Then

@@ -313,7 +313,7 @@ Partial Public Class AtualizacaoInsumosEmLote
                 _resultado.AddMensagem("Segue as validações de caráter informativo:")
                 _resultado.AddMensagem(" ")
                 _resultado.AddMensagem(_mensagens.ToString())
-                _resultado.Tipo = ResultadoExecucao.TipoMensagemResultadoExecucao.informacao
+                _resultado.Tipo = ResultadoExecucao.TipoMensagemResultadoExecucao.Informativa
             End If
 
             Return _resultado

@@ -369,7 +369,7 @@ Partial Public Class AtualizacaoInsumosEmLote
             SqlUpdt = SqlUpdt & "Preco_cins = " &
                                    If(info.IsColumnNull(info.ColumnNames.Preco_ins),
                                    "NULL",
-                                   Convert.ToString(info.Preco_ins, Globalization.CultureInfo.InvariantCulture))
+                                   Convert.ToString(info.Preco_ins, Global.System.Globalization.CultureInfo.InvariantCulture))
 
         End If
 

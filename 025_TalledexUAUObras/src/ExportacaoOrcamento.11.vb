@@ -392,7 +392,7 @@ Partial Public Class ExportacaoOrcamento
                     .Qdade_pls = infoPlanilha.Qdade_pla
                 End If
                 .Dini_pls = DateAdd("m", 0, DateSerial(Year(Mes), Month(Mes), 1))
-                .Dfim_pls = Talledex.UAU.Comp.MetodosGerais.RetornaInicioFimMes(Talledex.UAU.Comp.Enumeradores.TipoDataRetorno.Fim, Mes)
+                .Dfim_pls = Talledex.UAU.Comp.MetodosGerais.RetornaInicioFimMes(Talledex.UAU.Comp.Enumeradores.TipoDataRetorno.FinalMes, Mes)
             End With
             Return info
 
@@ -420,7 +420,7 @@ Partial Public Class ExportacaoOrcamento
                 row("Qdade_pls") = infoPlanilha.Qdade_pla
             End If
             row("Dini_pls") = DateAdd("m", 0, DateSerial(Year(Mes), Month(Mes), 1))
-            row("Dfim_pls") = Talledex.UAU.Comp.MetodosGerais.RetornaInicioFimMes(Talledex.UAU.Comp.Enumeradores.TipoDataRetorno.Fim, Mes)
+            row("Dfim_pls") = Talledex.UAU.Comp.MetodosGerais.RetornaInicioFimMes(Talledex.UAU.Comp.Enumeradores.TipoDataRetorno.FinalMes, Mes)
             Return row
 
         Catch ex As Exception

@@ -134,7 +134,7 @@ Partial Public Class GerControleFisicoOrcamento
             If strListaInsumos = "" Then Exit Sub
             Using controleFisicoComp As GerObras = New GerObras
 
-                obraOrc = controleFisicoComp.ConsultarObraOrcamentoPorChave(empresa, obra)
+                obraOrc = controleFisicoComp.ConsultarObraOrcamentoPorChave(empresa, obra).GetToItem(Of Repositorio.ObraOrcamentoInfo)()
                 ' This must be read before the Montar calls below, because the process query
                 ' depends on it.
                 blnutilizaFatDiretoNaLista = obraOrc.ConsumirSaldoListaFatDireto_obrOrc
@@ -167,7 +167,7 @@ Partial Public Class GerControleFisicoOrcamento
 
             Using controleFisicoComp As GerObras = New GerObras
 
-                obraOrc = controleFisicoComp.ConsultarObraOrcamentoPorChave(empresa, obra)
+                obraOrc = controleFisicoComp.ConsultarObraOrcamentoPorChave(empresa, obra).GetToItem(Of Repositorio.ObraOrcamentoInfo)()
                 blnutilizaFatDiretoNaLista = obraOrc.ConsumirSaldoListaFatDireto_obrOrc
 
             End Using

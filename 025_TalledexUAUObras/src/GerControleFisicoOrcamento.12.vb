@@ -399,7 +399,7 @@ Partial Public Class GerControleFisicoOrcamento
                 Return True
             End If
 
-            _ObraOrcamentoInfo = _ObraOrcamento.GetToItem(Of ObraOrcamentoInfo)(Nothing)
+            _ObraOrcamentoInfo = _ObraOrcamento.GetToItem(Of ObraOrcamentoInfo)()
             ' Allowed when the list does not control purchases, or when the purchase is direct
             ' billing and the obra does not consume list balance for direct billing.
             If _ObraOrcamentoInfo.ControlarComprasLFF_obrOrc = False Or (faturamentoDireto = True _

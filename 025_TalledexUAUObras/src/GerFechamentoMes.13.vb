@@ -250,7 +250,7 @@ Partial Public Class GerFechamentoMes
                 ' no automatic closing is applied.
                 GFechAutoItemProcSI.AtualizaPorcentItemProcSi(codigoEmpresa, codigoObra,
                         transfEst.GetProcessos(ContaProc), moedaAtiva, usuarioLog, False, False, True, 0,
-                        If(fechaAutomaticoObra, GerSiAprov.FechamentoAutomatico.SimParaSiTransferencia, GerSiAprov.FechamentoAutomatico.Nao), True, False)
+                        If(fechaAutomaticoObra, GerSiAprov.FechamentoAutomatico.fecSim, GerSiAprov.FechamentoAutomatico.fecNao), True, False)
             Next
 
             ' Each month gets a fresh projection. The loop stops at the first failing month,

@@ -258,7 +258,7 @@ Partial Public Class GerFechamentoMes
                 ' 25-OB1".
                 chaveComentario = $"PROCESSO {itemLista.NumProcesso}-{itemLista.Obra}".ToUpper()
                 gerAnexo.InserirComentario(GerAnexo.TipoComentario.Processo, chaveComentario, logBanco + log.ToString, DateTime.Now, usuario.ToUpper, itemLista.Empresa, Nothing, GerAnexo.TipoSelecaoComentario.Todos, Nothing)
-                gerAnexo.AtualizarVinculos(GerAnexo.TipoAnexo.Processo, chaveComentario, itemLista.Empresa, True)
+                gerAnexo.AtualizarVinculos(GerAnexo.TipoAnexo.Comentario, chaveComentario, itemLista.Empresa, True)
 
                 resultadoExecucao.AddMensagem($"O campo Data de Prorrogação da parcela {itemLista.NumParcela} foi alterado.")
                 resultadoExecucao.AddMensagem("Empresa: " & itemLista.Empresa & " - " & DescEmpresa)

@@ -146,7 +146,7 @@ Partial Public Class GerFechamentoMes
             Dim logItensListaComSolicitacao As String = String.Empty
 
             'Apenas Pls sem estrutura
-            listServicoSemTransferencia.AddRange(ListaServicosAprovados.Where(Function(cond) Not cond.TemEstrutura AndAlso (cond.Sequencia_sf = "" OrElse cond.Tipo_sf = 1) AndAlso cond.MesFechar_sf = mesFechamento).Select(Function(list) list))
+            listServicoSemTransferencia.AddRange(ListaServicosAprovados.Where(Function(cond) Not cond.TemEstrutura AndAlso (cond.Sequencia_sf = "" OrElse cond.Tipo_sf = 1) AndAlso cond.MesVo_sf = mesFechamento).Select(Function(list) list))
 
             Select Case dadosObraFecharMes.infoVoltaAutomatico.AcaoServicoNaoAcompanhado_va
                 Case 1 'Acompanhar serviços com sis aprovadas
@@ -185,7 +185,7 @@ Partial Public Class GerFechamentoMes
                     ' those with structure.
                     listServicoTransferir = New List(Of ServicosFechadosAprov)
                     'Manter valores de acompanhamento Executado igual ao acompanhamento no fechamento
-                    listServicoTransferir.AddRange(ListaServicosAprovados.Where(Function(cond) cond.MesFechar_sf = mesFechamento).Select(Function(list) list).AsEnumerable)
+                    listServicoTransferir.AddRange(ListaServicosAprovados.Where(Function(cond) cond.MesVo_sf = mesFechamento).Select(Function(list) list).AsEnumerable)
                     AtualizarPlanServMesFechamentoComAcompExecutado(listServicoTransferir)
             End Select
 

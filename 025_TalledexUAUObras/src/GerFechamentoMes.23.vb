@@ -124,10 +124,10 @@ Partial Public Class GerFechamentoMes
             Select Case dadosObra.infoVoltaAutomatico.AcaoSaldoSI_va
                 ' ZerarSaldo also goes through the transfer path. Bloquear never reaches it,
                 ' because it is handled during validation.
-                Case EnumeradoresFech.EnumSiSaldo.Transferir,
-                     EnumeradoresFech.EnumSiSaldo.TransferirProporcional,
-                     EnumeradoresFech.EnumSiSaldo.TransferirLinear,
-                     EnumeradoresFech.EnumSiSaldo.ZerarSaldo
+                Case EnumeradoresFech.EnumSiSaldo.transProxMes,
+                     EnumeradoresFech.EnumSiSaldo.transProporcional,
+                     EnumeradoresFech.EnumSiSaldo.transLinear,
+                     EnumeradoresFech.EnumSiSaldo.excluir
                     resultExec = TransferirSaldoInsumoVerba(dadosObra, mesFechamento)
             End Select
 
@@ -155,14 +155,14 @@ Partial Public Class GerFechamentoMes
             If ListaInsumosVerbaComSaldo.Count > 0 Then
 
                 Select Case dadosObra.infoVoltaAutomatico.AcaoSaldoSI_va
-                    Case EnumeradoresFech.EnumSiSaldo.Transferir,
-                         EnumeradoresFech.EnumSiSaldo.ZerarSaldo
+                    Case EnumeradoresFech.EnumSiSaldo.transProxMes,
+                         EnumeradoresFech.EnumSiSaldo.excluir
                         ' First throws if listaMesesFechamento is empty. All of the balance goes
                         ' to the month after the first closing month.
                         listaInsumosPlano = MontarListaInsumoVerbaDistribuirFechamento(ListaInsumosVerbaComSaldo, mesFechamento, (From x In dadosObra.listaMesesFechamento).First.MesSubsequente, dadosObra.infoVoltaAutomatico.AcaoSaldoSI_va)
 
-                    Case EnumeradoresFech.EnumSiSaldo.TransferirLinear,
-                         EnumeradoresFech.EnumSiSaldo.TransferirProporcional
+                    Case EnumeradoresFech.EnumSiSaldo.transLinear,
+                         EnumeradoresFech.EnumSiSaldo.transProporcional
                         listaInsumosPlano = MontarListaInsumoVerbaDistribuirLinearOuProporcionalFechamento(ListaInsumosVerbaComSaldo, mesFechamento, dadosObra)
 
                         ' No target months were planned, so the closing stops here before anything
@@ -223,14 +223,14 @@ Partial Public Class GerFechamentoMes
                 Case EnumeradoresFech.EnumSiSaldo.Bloquear
                     resultExec = MontarMensagemBloqueioInsumosVerbaComSaldo(ListaInsumosVerbaComSaldo, dadosObra)
 
-                Case EnumeradoresFech.EnumSiSaldo.Transferir,
-                     EnumeradoresFech.EnumSiSaldo.TransferirLinear,
-                     EnumeradoresFech.EnumSiSaldo.TransferirProporcional
+                Case EnumeradoresFech.EnumSiSaldo.transProxMes,
+                     EnumeradoresFech.EnumSiSaldo.transLinear,
+                     EnumeradoresFech.EnumSiSaldo.transProporcional
                     ' Only sets the flag and never clears it, so a flag set by an earlier step is
                     ' kept.
                     If ListaInsumosVerbaComSaldo.Count > 0 Then dadosObra.DadosParaTransferir = True
 
-                Case EnumeradoresFech.EnumSiSaldo.ZerarSaldo
+                Case EnumeradoresFech.EnumSiSaldo.excluir
                     ' Discarding checks contract links only when nothing has been flagged for
                     ' transfer yet. Any contract-linked balance then marks the data for transfer.
                     If dadosObra.DadosParaTransferir = False Then
@@ -481,7 +481,7 @@ Partial Public Class GerFechamentoMes
             Select Case dadosObraFecharMes.infoVoltaAutomatico.AcaoSaldoSI_va
                 ' Quantity items act only on Transferir. The linear, proportional and discard
                 ' actions leave them as they are.
-                Case EnumeradoresFech.EnumSiSaldo.Transferir
+                Case EnumeradoresFech.EnumSiSaldo.transProxMes
                     'Realiza a transferencia do saldo do insumo.
                     resultExec = TransferirSaldoInsumoQtde(dadosObraFecharMes, mesFechamento, _usuario)
             End Select
@@ -504,7 +504,7 @@ Partial Public Class GerFechamentoMes
 
                 ' Only Transferir marks quantity balances for transfer, in line with
                 ' ExecutarAcoesInsumosQtdeComSaldo.
-                Case EnumeradoresFech.EnumSiSaldo.Transferir
+                Case EnumeradoresFech.EnumSiSaldo.transProxMes
                     If ListaInsumosQtdeComSaldo.Count > 0 Then dadosObra.DadosParaTransferir = True
 
             End Select

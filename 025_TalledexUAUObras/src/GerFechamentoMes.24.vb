@@ -187,10 +187,10 @@ Partial Public Class GerFechamentoMes
                                                               ' Matches require MesPl to equal the insumo's
                                                               ' closing month. So mesSubsequente, taken from the
                                                               ' first match below, is that same month.
-                                                              Return a.ProdutoPl = dadosInsumo.Produto And
+                                                              Return a.Produto = dadosInsumo.Produto And
                                                               a.ItemPl = dadosInsumo.ItemPl And
-                                                              a.ServicoPl = dadosInsumo.Servico And
-                                                              a.ContratoPl = dadosInsumo.Contrato And
+                                                              a.Servico = dadosInsumo.Servico And
+                                                              a.Contrato = dadosInsumo.Contrato And
                                                               a.MesPl = dadosInsumo.MesFechamento
                                                             End Function).ToList
         ' Without an unfollowed service there is nothing to spread the balance over, so this
@@ -356,10 +356,10 @@ Partial Public Class GerFechamentoMes
       ' The approved quantity is deducted only for action 2. FirstOrDefault yields 0 when no
       ' approved service matches, and only the first match counts when several exist.
       If dadosObra.infoVoltaAutomatico.AcaoServicoNaoAcompanhado_va = 2 Then
-        Return ListaServicosAprovados.Where(Function(x) x.MesProc_sf = mesFechamento And
-                                     x.Produto_sf = produto And
+        Return ListaServicosAprovados.Where(Function(x) x.MesVo_sf = mesFechamento And
+                                     x.Prod_sf = produto And
                                      x.Contrato_sf = contrato And
-                                     x.Serv_sf = servico And
+                                     x.Comp_sf = servico And
                                      x.Item_sf = item).Select(Function(x) x.Qtde_sf).FirstOrDefault
       End If
       Return 0

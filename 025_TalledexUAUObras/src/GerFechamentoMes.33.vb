@@ -72,7 +72,7 @@ Partial Public Class GerFechamentoMes
             'Validação de permissões
             If MesFechamentoList.Count <> 0 AndAlso params.ValidarPermissao Then
                 If params.ValidarPermFechamentoAutomatico Then
-                    bo_PermFechamentoAutomatico = CBool(GerPermissoes.PossuiPermissao(params.Usuario, params.Empresa, params.Obra, "OBVOLTAAUTOMATICO", UAU.Comp.EnumPermissaoUAU.permExclusao))
+                    bo_PermFechamentoAutomatico = CBool(GerPermissoes.PossuiPermissao(params.Usuario, params.Empresa, params.Obra, "OBVOLTAAUTOMATICO", UAU.Comp.EnumPermissaoUAU.Exclusao))
                 End If
 
                 'Se não tem permissão VoltaAutomatica (Verificar permissão OBVOLTA e OBVOLTAAUTOMATICO)
@@ -82,7 +82,7 @@ Partial Public Class GerFechamentoMes
                     ' "abertura" text. If OBVOLTA is also denied, the value gets "OBVOLTA"
                     ' appended and the method returns with the permission message.
                     params.ProgramaSemPermissao = "OBVOLTAAUTOMATICO"
-                    ValidadePermissao = GerPermissoes.UsuarioPossuiPermissao(params.Usuario, params.Empresa, params.Obra, "OBVOLTA", UAU.Comp.EnumPermissaoUAU.permAlteracao)
+                    ValidadePermissao = GerPermissoes.UsuarioPossuiPermissao(params.Usuario, params.Empresa, params.Obra, "OBVOLTA", UAU.Comp.EnumPermissaoUAU.Alteracao)
                     If Not ValidadePermissao.TemPermissao Then
                         params.ProgramaSemPermissao = params.ProgramaSemPermissao & "OBVOLTA"
                         ResultadoExec.Mensagem = ValidadePermissao.MensValidacao
@@ -95,7 +95,7 @@ Partial Public Class GerFechamentoMes
             'Se esta fechando um mes de uma processo e o mes contém alguma medição fechada, significa que esta
             'obra tem o controle de fechamento automático habilitada.
             '---------------------------------
-            If PossuiMesObraFechado AndAlso GerPermissoes.PossuiPermissao(params.Usuario, params.Empresa, params.Obra, "OBVOLTAAUTOMATICO", Comp.EnumPermissaoUAU.permExclusao) Then
+            If PossuiMesObraFechado AndAlso GerPermissoes.PossuiPermissao(params.Usuario, params.Empresa, params.Obra, "OBVOLTAAUTOMATICO", Comp.EnumPermissaoUAU.Exclusao) Then
                 ' ListSIMesReaberto is built here, before the Volta rows are deleted further down,
                 ' so StatusVolta still shows whether each month was closed before this reopening.
                 ' FecharMesesReabertos reads that list later.

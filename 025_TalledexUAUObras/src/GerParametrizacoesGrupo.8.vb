@@ -97,7 +97,7 @@ Partial Public Class GerParametrizacoesGrupo
             Dim repPessoas As New Repositorio.Pessoas
             ' The permission result only blocks the update when listaInsumos has rows. Otherwise
             ' the update continues even without permission.
-            resultado = ValidarPermissaoPlanejamento(obra.Empresa_obr, obra.Cod_obr, usuario, "OBINSOBR", EnumPermissaoUAU.edita)
+            resultado = ValidarPermissaoPlanejamento(obra.Empresa_obr, obra.Cod_obr, usuario, "OBINSOBR", EnumPermissaoUAU.Alteracao)
 
             Dim listaInsumosCalc As New List(Of InsumoPlanPadrao)
 

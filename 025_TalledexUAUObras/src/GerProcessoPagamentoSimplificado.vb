@@ -172,7 +172,7 @@ Partial Public Class GerProcessoPagamentoSimplificado
             Else
                 gerAnexo.InserirComentario(Comp.GerAnexo.TipoComentario.Processo, ComentarioProcesso & "", String.Format("Processo de pagamento gerado através da tela {0}.", tela), Now(), loginUsrLogado.ToUpper, dadosProcesso.Empresa)
             End If
-            gerAnexo.AtualizarVinculos(Comp.GerAnexo.TipoAnexo.Processo, ComentarioProcesso, dadosProcesso.Empresa, atualizarVinculoAtual:=True)
+            gerAnexo.AtualizarVinculos(Comp.GerAnexo.TipoAnexo.Comentario, ComentarioProcesso, dadosProcesso.Empresa, atualizarVinculoAtual:=True)
 
             'COMMIT TRANSACTION
             If ProcessoHCM = False Then

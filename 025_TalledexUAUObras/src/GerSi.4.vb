@@ -311,7 +311,7 @@ Partial Public Class GerSi
                    ' Without a cache, each call goes to the database.
                    transacao =
                        VerificarTransacaoFinanceira(Empresa, Obra, Mes, Servico, Insumo).GetToItem(Of CompinsTransFinanceira)(
-                           Nothing)
+                           )
                End If
 
                '########## Se não Existe Transação Financeira retornar True

@@ -161,7 +161,7 @@ Partial Public Class GerSi
 
             sipend.LoadFromSqlRepository(sql.ToString())
             If sipend.RowCount > 0 Then
-                Dim lista = sipend.GetToList
+                Dim lista = sipend.GetToList(Of SiPendInfo)()
                 For Each him As SiPendInfo In lista
                     AtualizarPorcentSi(empresa, obra, him.Ins_si, him.PlMes_si)
                 Next

@@ -114,7 +114,7 @@ Partial Public Class GerSiAprov
             If aprovarAutomaticamente And Not geraProcessoFolha And Not aplicacaoMaterial Then
                 'A distribuição do valor dos descontos e acréscimos será feita de maneira proporcional aos valores totais das SIs.
                 resultadoExecucao = DistribuirAcrescDesc(empresa, obra, processo, moedaAtiva, usuario, -1, 0, 0, obraComFechamentoAutomatico, fechandoMes,
-                               If(desconsiderarApropDataPgto, ProcessoApropDataPagto.semDataPagto, If(apropDesc, ProcessoApropDataPagto.comDataPagto, ProcessoApropDataPagto.consultar)))
+                               If(desconsiderarApropDataPgto, ProcessoApropDataPagto.Nao, If(apropDesc, ProcessoApropDataPagto.Sim, ProcessoApropDataPagto.consultar)))
                 If Not resultadoExecucao.Sucesso Then
                     Return resultadoExecucao
                 End If

@@ -486,7 +486,7 @@ Partial Public Class GerSiAprov
 
             Next
 
-            projecaoSI.origemGeracaoSi = OrigemGeracaoSi.SiAprovDesc
+            projecaoSI.origemGeracaoSi = ProjecaoSI.enumOrigemGeracaoSi.DistrAcrescDesc
 
             resultado = projecaoSI.GerarSILista(_usuario, _moedaAtiva)
 
@@ -497,7 +497,7 @@ Partial Public Class GerSiAprov
             ' Planning links are not refreshed during a month close.
             If Not fechandoMes Then
                 Dim geradorControleStatus As New GerControleStatusPlanejamento With {
-                    .origemChamada = OrigemChamada.SiAprovada
+                    .origemChamada = GerControleStatusPlanejamento.enumOrigemChamada.DistrAcrescDesc
                 }
                 geradorControleStatus.AtualizarVinculosPLDoProcessoAlterado(codEmpresa, codObra, numProcesso, _usuario)
             End If

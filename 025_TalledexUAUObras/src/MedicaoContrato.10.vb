@@ -325,7 +325,7 @@ Partial Public Class MedicaoContrato
                 resultado.Sucesso = gerMedicao.ExcluirAdContSiMed(adiantamento)
 
                 _EventosAcoesValue.onExecutarAcao("Atualizando vínculo adiantamento medição. " & adiantamento.NumAdContSi_AdSiMed, _listaAdiantamentosItem.Count)
-                resultado = gerMedicao.AtualizarVincAdiantMedicao(empresa, contrato, medicao, adiantamento.NumAdiantVinc_AdSiMed, adiantamento.Valor_AdSiMed, TipoAtualizacao.adicao)
+                resultado = gerMedicao.AtualizarVincAdiantMedicao(empresa, contrato, medicao, adiantamento.NumAdiantVinc_AdSiMed, adiantamento.Valor_AdSiMed, TipoAtualizacao.somarValor)
 
             Next
 

@@ -223,7 +223,7 @@ Partial Public Class MedicaoContrato
                                           contrato,
                                           medicao)
 
-            rs = objMed.LoadSqlRecordset(commandSql:=strComandoSQL, commandType:=UAUADODB.CommandTypeEnum.adCmdText)
+            rs = objMed.LoadSqlRecordset(sql:=strComandoSQL, commandType:=UAUADODB.CommandTypeEnum.adCmdText)
 
             If rs.RecordCount > 0 Then
                 ' The flag is both input and output: it is only worked out when the caller passes
@@ -271,7 +271,7 @@ Partial Public Class MedicaoContrato
                                                   contrato,
                                                   medicao)
 
-                rs = objMed.LoadSqlRecordset(commandSql:=strComandoSQL, commandType:=UAUADODB.CommandTypeEnum.adCmdText)
+                rs = objMed.LoadSqlRecordset(sql:=strComandoSQL, commandType:=UAUADODB.CommandTypeEnum.adCmdText)
                 blnZerada = (rs.RecordCount > 0)
             End If
 
@@ -349,7 +349,7 @@ Partial Public Class MedicaoContrato
             1 AS TipoConsulta
         FROM MedicoesCalculadas"
 
-            rs = objMed.LoadSqlRecordset(commandSql:=strComandoSQL, commandType:=UAUADODB.CommandTypeEnum.adCmdText)
+            rs = objMed.LoadSqlRecordset(sql:=strComandoSQL, commandType:=UAUADODB.CommandTypeEnum.adCmdText)
 
             Dim listaTemp As New HashSet(Of String)
 
@@ -420,7 +420,7 @@ Partial Public Class MedicaoContrato
             FROM MedicoesCalculadas"
 
 
-                rs = objMed.LoadSqlRecordset(commandSql:=strComandoSQL, commandType:=UAUADODB.CommandTypeEnum.adCmdText)
+                rs = objMed.LoadSqlRecordset(sql:=strComandoSQL, commandType:=UAUADODB.CommandTypeEnum.adCmdText)
 
                 ' Processar medições com fórmula DESCONTO POR EXCEDENTE
                 While Not rs.EOF

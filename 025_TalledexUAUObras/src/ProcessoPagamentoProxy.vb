@@ -461,7 +461,7 @@ Public Class ProcessoPagamentoProxy
     Public Sub AdicionaComentarioAnexo(mensagem As String, chave As String, usuario As String) Implements IProcessoPagamentoProxy.AdicionaComentarioAnexo
         Dim gerAnexos As New GerAnexo
         gerAnexos.InserirComentario(GerAnexo.TipoComentario.TituloProcesso, chave.ToUpper, mensagem, Now, usuario, 0, Nothing, GerAnexo.TipoSelecaoComentario.Nenhum, Nothing)
-        gerAnexos.AtualizarVinculos(GerAnexo.TipoAnexo.Processo, chave.ToUpper, String.Empty, True)
+        gerAnexos.AtualizarVinculos(GerAnexo.TipoAnexo.Comentario, chave.ToUpper, String.Empty, True)
     End Sub
     Public Sub ExcluirAnexos(chave As String) Implements IProcessoPagamentoProxy.ExcluirAnexos
         Dim gerAnexos As New GerAnexo

@@ -238,4 +238,24 @@ Public Class Vp
         End Set
     End Property
 
+    ' Predicates for FindIndex over the sales plan lists of the product and contract moved.
+    Public Function BuscarMesPlVp(ByVal info As Repositorio.PlanVenInfo) As Boolean
+        Return info.Empresa_plv = empresaTransfVp AndAlso info.Obra_plv = obraTransfVp AndAlso info.Prod_plv = produtoTransfVp AndAlso
+               info.Contrato_plv = contratoTransfVp AndAlso info.Mes_plv = mesVp
+    End Function
+
+    Public Function BuscarPlVenProd(ByVal info As Repositorio.PlanVenProdInfo) As Boolean
+        Return info.Empresa_pv = empresaTransfVp AndAlso info.Obra_pv = obraTransfVp AndAlso info.Prod_pv = produtoTransfVp AndAlso
+               info.Contrato_pv = contratoTransfVp
+    End Function
+
+    Public Function BuscarPlVenProd(ByVal info As Repositorio.PlanProdInfo) As Boolean
+        Return info.Empresa_ppl = empresaTransfVp AndAlso info.Obra_ppl = obraTransfVp AndAlso info.Prod_ppl = produtoTransfVp AndAlso
+               info.Contrato_ppl = contratoTransfVp
+    End Function
+
+    Public Function BuscarPlVendaProdNVP(ByVal info As Repositorio.PlanVenProdInfo) As Boolean
+        Return BuscarPlVenProd(info) AndAlso info.Mes_pv = mesVp
+    End Function
+
 End Class

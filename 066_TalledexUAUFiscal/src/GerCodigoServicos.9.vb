@@ -228,10 +228,10 @@ Partial Public Class GerCodigoServicos
                             ' keeps the due date, CAP description and other fields of the first
                             ' row that created it.
                             Dim indexExistente As Integer = resultDesconto.FindIndex(Function(desconto) desconto.CodFornecedor = rsImpostos.Fields("CodFornecedor").Value _
-                                                                                     AndAlso desconto.Imposto = rsImpostos.Fields("DescrCodImposto").Value _
-                                                                                     AndAlso desconto.CapServico = rsImpostos.Fields("CAP").Value _
-                                                                                     AndAlso desconto.CodMovFinanc = rsImpostos.Fields("CodMovFinanc").Value _
-                                                                                     AndAlso desconto.TipoVenc = rsImpostos.Fields("TipoVenc").Value)
+                                                                                     AndAlso desconto.DescricaoDesconto = rsImpostos.Fields("DescrCodImposto").Value _
+                                                                                     AndAlso desconto.Cap = rsImpostos.Fields("CAP").Value _
+                                                                                     AndAlso desconto.CodigoCmf = rsImpostos.Fields("CodMovFinanc").Value _
+                                                                                     AndAlso desconto.TipoVencimento = rsImpostos.Fields("TipoVenc").Value)
 
                             If indexExistente = -1 Then
                                 descontoImpostoTemp = New DescontoImpostoCodigoServicoFiscal()
@@ -431,10 +431,10 @@ Partial Public Class GerCodigoServicos
                     If valorImposto > 0 OrElse {7, 8, 9}.Contains(rsImpostos.Fields("TipoImpostoCad").Value) Then
                         'Adicionado validação para que o desconto com ValorImposto menor ou igual a zero não seja adicionado.
                         Dim indexExistente As Integer = resultDesconto.FindIndex(Function(desconto) desconto.CodFornecedor = rsImpostos.Fields("CodFornecedor").Value _
-                                                                                 AndAlso desconto.Imposto = rsImpostos.Fields("DescrCodImposto").Value _
-                                                                                 AndAlso desconto.CapServico = rsImpostos.Fields("CAP").Value _
-                                                                                 AndAlso desconto.CodMovFinanc = rsImpostos.Fields("CodMovFinanc").Value _
-                                                                                 AndAlso desconto.TipoVenc = rsImpostos.Fields("TipoVenc").Value)
+                                                                                 AndAlso desconto.DescricaoDesconto = rsImpostos.Fields("DescrCodImposto").Value _
+                                                                                 AndAlso desconto.Cap = rsImpostos.Fields("CAP").Value _
+                                                                                 AndAlso desconto.CodigoCmf = rsImpostos.Fields("CodMovFinanc").Value _
+                                                                                 AndAlso desconto.TipoVencimento = rsImpostos.Fields("TipoVenc").Value)
 
                         ' When the CAP is empty, the parameter row's CAP and description are used,
                         ' as in the other overload.

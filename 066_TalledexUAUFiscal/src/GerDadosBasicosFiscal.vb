@@ -11,8 +11,8 @@ Public Class GerDadosBasicosFiscal
             Dim oCodigoServicoFiscal As New Repositorio.CodigoServicoFiscal()
             ' The second argument names the DTO field each selected column fills, so the
             ' returned items carry only these fields.
-            oCodigoServicoFiscal.Query.AddResultColumn(Repositorio.CodigoServicoFiscal.ColumnsName.Num_csf, CodigoServicoFiscalDTO.Fields.Codigo)
-            oCodigoServicoFiscal.Query.AddResultColumn(Repositorio.CodigoServicoFiscal.ColumnsName.Descr_csf, CodigoServicoFiscalDTO.Fields.Descricao)
+            oCodigoServicoFiscal.Query.AddResultColumn(Repositorio.CodigoServicoFiscal.ColumnNames.Num_csf, CodigoServicoFiscalDTO.NomeJSON.Num_csf)
+            oCodigoServicoFiscal.Query.AddResultColumn(Repositorio.CodigoServicoFiscal.ColumnNames.Descr_csf, CodigoServicoFiscalDTO.NomeJSON.Descr_csf)
 
             oCodigoServicoFiscal.Where.AtInat_csf.Value = EnumStatusAtivoInativo.Ativo
             oCodigoServicoFiscal.Where.AtInat_csf.Operator = DAL.WhereParameter.Operand.Equal
@@ -30,9 +30,9 @@ Public Class GerDadosBasicosFiscal
     Public Function ConsultarCAPsAtivos() As List(Of CapDTO)
         Dim oCap As New Repositorio.CAP
         Try
-            oCap.Query.AddResultColumn(Repositorio.CAP.ColumnsName.Codigo_cger, CapDTO.Fields.Codigo)
-            oCap.Query.AddResultColumn(Repositorio.CAP.ColumnsName.Desc_cger, CapDTO.Fields.Descricao)
-            oCap.Query.AddResultColumn(Repositorio.CAP.ColumnsName.TipoCap_Cger, CapDTO.Fields.Tipo)
+            oCap.Query.AddResultColumn(Repositorio.CAP.ColumnNames.Codigo_cger, CapDTO.NomeJSON.Codigo_cger)
+            oCap.Query.AddResultColumn(Repositorio.CAP.ColumnNames.Desc_cger, CapDTO.NomeJSON.Desc_cger)
+            oCap.Query.AddResultColumn(Repositorio.CAP.ColumnNames.TipoCap_Cger, CapDTO.NomeJSON.TipoCap_Cger)
 
             ' The only filter is status equal to active, so inactive cost groups are excluded.
             oCap.Where.AtInat_cger.Value = EnumStatusAtivoInativo.Ativo

@@ -298,7 +298,7 @@ Public Class GerLancamentoFiscalImp
     <ComVisible(False)>
     Private Function ValidarDadosObrigatoriosLancamentoFiscais(lancamentos As List(Of Importacao.Lancamento)) As Comp.ResultadoExecucao
         Try
-            Dim rLac As New LancFiscal
+            Dim rLac As New Repositorio.LancFiscal
             Dim resultado As New Comp.ResultadoExecucao
             Dim gerConfiguracoesUAU As New Comp.GerConfiguracoesUAU
             resultado.Sucesso = True
@@ -1098,7 +1098,7 @@ Public Class GerLancamentoFiscalImp
         Dim strSql As String
         Dim strMensagem As String = ""
         Dim rst As Recordset
-        Dim ObjLF As New LancFiscal
+        Dim ObjLF As New Repositorio.LancFiscal
         Dim resultado As New Comp.ResultadoExecucao
 
         Try
@@ -1298,7 +1298,7 @@ Public Class GerLancamentoFiscalImp
     ''' be parseable and the amounts already rounded.
     ''' </summary>
     Private Function InserirLancamentos(ByVal lancamentos As List(Of Importacao.Lancamento), usrLogin As String, Optional gerenciaTransacaoExternamente As Boolean = False) As Comp.ResultadoExecucao
-        Dim banco As New LancFiscal
+        Dim banco As New Repositorio.LancFiscal
         Dim bancoSoc As New LancSocietario
         Dim resultado As New Comp.ResultadoExecucao
         Dim TransMgr As TransactionMgr = Nothing

@@ -173,7 +173,7 @@ Public Class GerMapaLucroImobiliario
         Dim resultado As ResultadoExecucao
 
         Try
-            Dim ofcsArquivoExcel As New Utilitarios.Excel.ArquivoExcel()
+            Dim ofcsArquivoExcel As New Comp.Utilitarios.Excel.ArquivoExcel()
             Dim colunas As List(Of String) = New List(Of String)
             Dim nomePlanilha = "Plan1"
 
@@ -190,7 +190,7 @@ Public Class GerMapaLucroImobiliario
         Dim resultado As ResultadoExecucao
 
         Try
-            Dim arquivoExcel As New Utilitarios.Excel.ArquivoExcel()
+            Dim arquivoExcel As New Comp.Utilitarios.Excel.ArquivoExcel()
             resultado = arquivoExcel.VerificarColunas(colunasConfigMapaLucro, rsDados)
 
         Catch ex As Exception
@@ -203,7 +203,7 @@ Public Class GerMapaLucroImobiliario
     Public Function GerarPlanilhaParcelas(nomeArquivo As String, rsSaldoFinalCliente As UAUADODB.Recordset) As ResultadoExecucao
         Dim resultado As ResultadoExecucao
 
-        Dim ofcsArquivoExcel As New Utilitarios.Excel.ArquivoExcel()
+        Dim ofcsArquivoExcel As New Comp.Utilitarios.Excel.ArquivoExcel()
         Dim nomePlanilha = "Parcelas"
         Dim stModelo As New System.Text.StringBuilder
         Dim colunas As List(Of String) = New List(Of String)

@@ -1232,7 +1232,7 @@ Namespace DevolucaoDeMaterial
                     ' upper case. Example: process 15 on site ab1 gives PROCESSO 15-AB1.
                     anexo.InserirComentario(GerAnexo.TipoComentario.Processo, UCase("PROCESSO " & processo & "-" & Me._obra),
                                             comentario, Now, Me._usuario, Me._empresa, Nothing, CType(1, GerAnexo.TipoSelecaoComentario), Nothing)
-                    anexo.AtualizarVinculos(GerAnexo.TipoAnexo.Processo, UCase("PROCESSO " & processo & "-" & Me._obra), Me._empresa, True)
+                    anexo.AtualizarVinculos(GerAnexo.TipoAnexo.Comentario, UCase("PROCESSO " & processo & "-" & Me._obra), Me._empresa, True)
                 End Using
 
                 Return devolucao

@@ -485,7 +485,7 @@ Public Class Pedidos
             oGerAnexo.InserirComentario(Comp.GerAnexo.TipoComentario.Vinculado, chaveAnexo, mensagemAnexo, Date.Now,
                                         usuario, empresa, Nothing, Comp.GerAnexo.TipoSelecaoComentario.Todos, Nothing)
 
-            oGerAnexo.AtualizarVinculos(Comp.GerAnexo.TipoAnexo.Pedidos, chaveAnexo, empresa, True)
+            oGerAnexo.AtualizarVinculos(Comp.GerAnexo.TipoAnexo.Comentario, chaveAnexo, empresa, True)
 
         Catch ex As Exception
             Throw
@@ -518,7 +518,7 @@ Public Class Pedidos
             oGerAnexo.InserirComentario(Comp.GerAnexo.TipoComentario.Vinculado, chaveAnexo, msgComentario, Date.Now,
                                         Helpers.Sistema.UAUInfra.ContextoSeguranca.UsuarioUAU, empresa, Nothing, Comp.GerAnexo.TipoSelecaoComentario.Todos, Nothing)
 
-            oGerAnexo.AtualizarVinculos(Comp.GerAnexo.TipoAnexo.Pedidos, chaveAnexo, empresa, True)
+            oGerAnexo.AtualizarVinculos(Comp.GerAnexo.TipoAnexo.Comentario, chaveAnexo, empresa, True)
 
         Catch ex As Exception
             Throw

@@ -25,7 +25,7 @@ Partial Public Class GerRecebimento
                 .Append(" UPDATE " & RecPgtoDivMovtoObj.QuerySource & " SET ")
                 ' Month comes first in this format. The order must match how the database reads
                 ' string dates, or day and month are swapped.
-                .Append(RecPgtoDivMovtoObj.Cols.DataContabil_rpd & " = '" & Format(data, "MM/dd/yyyy") & "' ")
+                .Append(RecPgtoDivMovtoObj.ColumnNamesCOM.DataContabil_rpd & " = '" & Format(data, "MM/dd/yyyy") & "' ")
                 ' The WHERE filters on columns of PropostaRecebePgto, so this join is what lets
                 ' the division rows be chosen by receipt, type, contract and company; without it
                 ' those column names would not resolve.
@@ -33,10 +33,10 @@ Partial Public Class GerRecebimento
                 .Append(" INNER JOIN PropostaRecebePgtoDiv ")
                 .Append(" On PropostaRecebePgtoDiv.NumPrpg_rpd = PropostaRecebePgto.Num_prpg ")
                 .Append(" WHERE ")
-                .Append(RecPgtoDivMovtoObj.Cols.NumReceb_prpg & " = " & numReceb & " AND ")
-                .Append(RecPgtoDivMovtoObj.Cols.Tipo_prpg & " = '" & LiteralTextoSql(tipo) & "' AND ")
-                .Append(RecPgtoDivMovtoObj.Cols.NumCont_prpg & " = " & numCont & " AND ")
-                .Append(RecPgtoDivMovtoObj.Cols.Empresa_prpg & " = " & empresa)
+                .Append(PropostaRecebePgto.ColumnNames.NumReceb_prpg & " = " & numReceb & " AND ")
+                .Append(PropostaRecebePgto.ColumnNames.Tipo_prpg & " = '" & LiteralTextoSql(tipo) & "' AND ")
+                .Append(PropostaRecebePgto.ColumnNames.NumCont_prpg & " = " & numCont & " AND ")
+                .Append(PropostaRecebePgto.ColumnNames.Empresa_prpg & " = " & empresa)
             End With
             RecPgtoDivMovtoObj.ExecuteSql(sql.ToString, Nothing, CommandTypeEnum.adCmdText)
         Catch ex As Exception
@@ -54,13 +54,13 @@ Partial Public Class GerRecebimento
         Try
             With sql
                 .Append(" UPDATE " & recebidoPropostaObj.QuerySource & " SET ")
-                .Append(recebidoPropostaObj.Cols.Status_ppr & " = 1 ")
+                .Append(recebidoPropostaObj.ColumnNamesCOM.Status_ppr & " = 1 ")
                 .Append(" WHERE ")
-                .Append(recebidoPropostaObj.Cols.Num_ppr & " = " & NumParcelasRecebidas & " AND ")
+                .Append(recebidoPropostaObj.ColumnNamesCOM.Num_ppr & " = " & NumParcelasRecebidas & " AND ")
                 ' The threshold is written as literal text, so the current culture's decimal
                 ' separator cannot change it. A remaining value of up to one cent counts as
                 ' settled.
-                .Append(recebidoPropostaObj.Cols.Valor_ppr & " <= " & "0.01")
+                .Append(recebidoPropostaObj.ColumnNamesCOM.Valor_ppr & " <= " & "0.01")
             End With
             recebidoPropostaObj.ExecuteSql(sql.ToString, Nothing, CommandTypeEnum.adCmdText)
         Catch ex As Exception
@@ -73,7 +73,7 @@ Partial Public Class GerRecebimento
         Dim contasReceberObj As New ContasReceber
         Dim contasReceberInfoObj As New ContasReceberInfo
         Try
-            contasReceberObj.Query.AddResultColumn(contasReceberInfoObj.Cols.Status_Prc)
+            contasReceberObj.Query.AddResultColumn(contasReceberInfoObj.ColumnNames.Status_Prc)
             contasReceberObj.Where.Empresa_prc.Value = empresa
             contasReceberObj.Where.Obra_Prc.Operator = WhereParameter.Operand.Equal
             contasReceberObj.Where.Obra_Prc.UseParameter = False
@@ -108,14 +108,14 @@ Partial Public Class GerRecebimento
         Try
             With sql
                 .Append(" UPDATE " & contasReceberObj.QuerySource & " SET ")
-                .Append(contasReceberObj.Cols.Status_Prc & " = " & status)
+                .Append(contasReceberObj.ColumnNamesCOM.Status_Prc & " = " & status)
                 .Append(" WHERE ")
-                .Append(contasReceberObj.Cols.Empresa_prc & " = " & empresa & " AND ")
-                .Append(contasReceberObj.Cols.Obra_Prc & " = '" & LiteralTextoSql(obra) & "' AND ") 'Valor entre apostrofos é tratado como parametro pela ExecuteSql()
-                .Append(contasReceberObj.Cols.NumVend_prc & " = " & venda & " AND ")
-                .Append(contasReceberObj.Cols.NumParc_Prc & " = " & numParc & " AND ")
-                .Append(contasReceberObj.Cols.Tipo_Prc & " = '" & LiteralTextoSql(tipoParc) & "' AND ") 'Valor entre apostrofos é tratado como parametro pela ExecuteSql()
-                .Append(contasReceberObj.Cols.NumParcGer_Prc & " = " & numParcGer)
+                .Append(contasReceberObj.ColumnNamesCOM.Empresa_prc & " = " & empresa & " AND ")
+                .Append(contasReceberObj.ColumnNamesCOM.Obra_Prc & " = '" & LiteralTextoSql(obra) & "' AND ") 'Valor entre apostrofos é tratado como parametro pela ExecuteSql()
+                .Append(contasReceberObj.ColumnNamesCOM.NumVend_prc & " = " & venda & " AND ")
+                .Append(contasReceberObj.ColumnNamesCOM.NumParc_Prc & " = " & numParc & " AND ")
+                .Append(contasReceberObj.ColumnNamesCOM.Tipo_Prc & " = '" & LiteralTextoSql(tipoParc) & "' AND ") 'Valor entre apostrofos é tratado como parametro pela ExecuteSql()
+                .Append(contasReceberObj.ColumnNamesCOM.NumParcGer_Prc & " = " & numParcGer)
             End With
             contasReceberObj.ExecuteSql(sql.ToString, Nothing, CommandTypeEnum.adCmdText)
         Catch ex As Exception
@@ -144,13 +144,13 @@ Partial Public Class GerRecebimento
         Try
             With sql
                 .Append(" UPDATE " & contasReceberObj.QuerySource & " SET ")
-                .Append(contasReceberObj.Cols.Status_Prc & " = 0 ") 'Não selecinada para separação do recebimento
+                .Append(contasReceberObj.ColumnNamesCOM.Status_Prc & " = 0 ") 'Não selecinada para separação do recebimento
                 .Append(" WHERE ")
-                .Append(contasReceberObj.Cols.Empresa_prc & " = " & empresa & " AND ")
-                .Append(contasReceberObj.Cols.Obra_Prc & " = '" & LiteralTextoSql(obra) & "' AND ") 'Valor entre apostrofos é tratado como parametro pela ExecuteSql()
+                .Append(contasReceberObj.ColumnNamesCOM.Empresa_prc & " = " & empresa & " AND ")
+                .Append(contasReceberObj.ColumnNamesCOM.Obra_Prc & " = '" & LiteralTextoSql(obra) & "' AND ") 'Valor entre apostrofos é tratado como parametro pela ExecuteSql()
                 ' Only instalments currently selected are reset. This clears every selected
                 ' instalment of the company and obra, whatever the sale.
-                .Append(contasReceberObj.Cols.Status_Prc & " = 1 ") '1 é Selecionada para separação do recebimento
+                .Append(contasReceberObj.ColumnNamesCOM.Status_Prc & " = 1 ") '1 é Selecionada para separação do recebimento
             End With
             contasReceberObj.ExecuteSql(sql.ToString, Nothing, CommandTypeEnum.adCmdText)
         Catch ex As Exception

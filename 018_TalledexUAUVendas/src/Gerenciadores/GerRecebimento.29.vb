@@ -81,7 +81,7 @@ Partial Public Class GerRecebimento
                         .Where.NumPrpg_prpc.Operator = WhereParameter.Operand.IN
                         .Where.NumPrpg_prpc.Value = strNumRect
 
-                        .Query.Load(Talledex.UAU.DAL.DynamicQuery.ConjunctionType.And)
+                        .Query.Load(Talledex.UAU.DAL.WhereParameter.Conj.And)
 
                         Dim oreccartoes As UAUrecordset
                         oreccartoes = .DefaultView
@@ -122,7 +122,7 @@ Partial Public Class GerRecebimento
                     With oPropostaRecebePgtoCartao
                         .Where.NumPrpg_prpc.Operator = WhereParameter.Operand.IN
                         .Where.NumPrpg_prpc.Value = strNumRect
-                        .Query.Load(Talledex.UAU.DAL.DynamicQuery.ConjunctionType.And)
+                        .Query.Load(Talledex.UAU.DAL.WhereParameter.Conj.And)
                         While Not .DefaultView.EOF
                             oPropostaRecebePgtoCartaoExclusao.Delete(oPropostaRecebePgtoCartao.DefaultView.Fields("NumPrpg_prpc").Value)
                             .DefaultView.MoveNext()
@@ -166,7 +166,7 @@ Partial Public Class GerRecebimento
                                          WhereParameter.Operand.Equal, _
                                          Enumeradores.EnumeradoresVenda.EntradaSaida.Entrada)
 
-                .Query.Load(DynamicQuery.ConjunctionType.And)
+                .Query.Load(WhereParameter.Conj.And)
 
                 If .DefaultView.EOF Then
                     Return False
@@ -225,7 +225,7 @@ Partial Public Class GerRecebimento
                                          WhereParameter.Operand.IN, _
                                          recebimento)
 
-                .Query.Load(DynamicQuery.ConjunctionType.And)
+                .Query.Load(WhereParameter.Conj.And)
 
             End With
 
@@ -451,7 +451,7 @@ Partial Public Class GerRecebimento
                 .Where.NumContRpg_esrp.Value = 1
                 .Where.EntSai_esrp.Value = EntSai
 
-                .Query.Load(DynamicQuery.ConjunctionType.And)
+                .Query.Load(WhereParameter.Conj.And)
 
             End With
 

@@ -298,7 +298,7 @@ Namespace Gerenciadores
                             ' commission to the cent.
                             oRegNovaParcela.ValComissao_ctrc = Math.Round(ValTotalComDoc - ValTotalSemDoc, 2)
                         Else
-                            oRegInsere.Destroy(False)
+                            oRegInsere.MarkAsDeleted()
                             oRegNovaParcela.ValComissao_ctrc = ValTotalComDoc
                         End If
 

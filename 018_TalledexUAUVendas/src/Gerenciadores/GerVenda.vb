@@ -46,6 +46,92 @@ Namespace Gerenciadores
             repositorio.ExecuteSql(sql.ToString, parametros)
         End Sub
 
+        ''' <summary>
+        ''' True when the company's setting WBuscarApenasVendedoresQuePossuemHierarquia (ConfigEmpresas) is on
+        ''' (a value other than 0): a sale's vendor must then be in a commission structure.
+        ''' </summary>
+        Public Function ConfigGeralBuscarApenasVendedoresQuePossuemHierarquia(empresa As Integer) As Boolean
+            Dim gerConfig As New Talledex.UAU.Comp.GerConfiguracoesUAU
+            Dim cfgEmpresa As Talledex.UAU.Repositorio.ConfigEmpresas = gerConfig.ConsultarConfigEmpresaPorChave(CShort(empresa), 0, "WBuscarApenasVendedoresQuePossuemHierarquia", 0)
+            Return cfgEmpresa.RowCount > 0 AndAlso Val(cfgEmpresa.GetColumn("Valor_cfg") & "") <> 0
+        End Function
+
+        ''' <summary>
+        ''' The sale's instalments to receive (Comp.GerVenda.BuscaParcAReceber with customFiltro, residue,
+        ''' permission, carteira and ordering as given), each with its value calculated at datacalculo,
+        ''' corrected to dataDeProrroga (Antecipa: present value) in ValorReaj and the vlr*/tx* columns.
+        ''' ApenasParcelasAberto keeps only Status_Prc 0; considerarParcelasVencidas/AVencer keep only the
+        ''' instalments due before/from datacalculo.
+        ''' </summary>
+        Public Function RetornarParcelasReajustadasVenda(empresa As Integer, obra As String, nrovnd As Integer,
+                                                         considerarParcelasVencidas As Boolean, considerarParcelasAVencer As Boolean,
+                                                         considerarParcelasASubstituir As Boolean, ApenasParcelasAberto As Boolean,
+                                                         datacalculo As Date, dataDeProrroga As Date, Antecipa As Boolean,
+                                                         Optional customFiltro As String = "", Optional gerarResiduoCorrecao As Boolean = False,
+                                                         Optional dataRecebimento As Date = Nothing, Optional somenteParcPermissao As Boolean = False,
+                                                         Optional usuario As String = "", Optional desconsiderarParcelasVendaCarteira As Boolean = False,
+                                                         Optional ordenacaoParcelas As String = "") As DataTable
+            Dim tabela As DataTable = Talledex.UAU.Comp.MetodosGerais.RetornaDataTable(BuscaParcAReceber(CShort(empresa), obra, nrovnd, False, False, False, True,
+                                                                                                          If(customFiltro, ""), gerarResiduoCorrecao, dataRecebimento,
+                                                                                                          somenteParcPermissao, If(usuario, ""), If(ordenacaoParcelas, ""),
+                                                                                                          desconsiderarParcelasVendaCarteira))
+            For Each linha As DataRow In tabela.Select()
+                Dim vencimento As Date = CDate(linha("Data_Prc")).Date
+                If (ApenasParcelasAberto AndAlso CInt(linha("Status_Prc")) <> 0) OrElse
+                   (considerarParcelasVencidas AndAlso Not considerarParcelasAVencer AndAlso vencimento >= datacalculo.Date) OrElse
+                   (considerarParcelasAVencer AndAlso Not considerarParcelasVencidas AndAlso vencimento < datacalculo.Date) Then
+                    tabela.Rows.Remove(linha)
+                End If
+            Next
+
+            Using ambiente As New Global.UAU.VendasProxy.CalculoParcela.AmbienteCalculoParcelas()
+                PreencherValoresReajustados(tabela, ambiente, datacalculo, dataDeProrroga, Antecipa)
+            End Using
+            Return tabela
+        End Function
+
+        ''' <summary>
+        ''' The proposal's instalments (Comp.GerPropostaVenda.BuscaParcelasProposta, listaParcelas appended to
+        ''' its WHERE), calculated at dataCalculo with the proposal's index plan, corrected to dataProrroga.
+        ''' </summary>
+        Public Function RetornarParcelasReajustadasProposta(empresa As Integer, obra As String, numero As Integer, listaParcelas As String,
+                                                            dataProrroga As Date, dataCalculo As Date, Antecipa As Boolean) As DataTable
+            Dim gerProposta As New Talledex.UAU.Comp.GerPropostaVenda
+            Dim tabela As DataTable = Talledex.UAU.Comp.MetodosGerais.RetornaDataTable(gerProposta.BuscaParcelasProposta(empresa & "|" & obra, numero, If(listaParcelas, ""), ""))
+
+            Using ambiente As New Global.UAU.VendasProxy.CalculoParcela.AmbienteCalculoParcelas()
+                ambiente.CarregarPlanoIndexadorPorProposta(numero)
+                PreencherValoresReajustados(tabela, ambiente, dataCalculo, dataProrroga, Antecipa)
+            End Using
+            Return tabela
+        End Function
+
+        ''' <summary>
+        ''' Writes each row's calculation into the placeholder columns the queries return (ValorReaj, vlr*, tx*).
+        ''' </summary>
+        Private Sub PreencherValoresReajustados(tabela As DataTable, ambiente As Global.UAU.VendasProxy.CalculoParcela.AmbienteCalculoParcelas,
+                                                dataCalculo As Date, dataCorrecao As Date, valorPresente As Boolean)
+            For Each linha As DataRow In tabela.Rows
+                Dim calculo As Global.UAU.CalculoParcelas.Services.Interfaces.clsParcelaCalculada = ambiente.RetornaCalculoDaParcela(linha, dataCalculo, dataCorrecao, valorPresente, False, False)
+                Dim valores As New Dictionary(Of String, Object) From {
+                    {"ValorReaj", calculo.dblValorParcela}, {"vlrJurosParcela", calculo.dblValJurosParcela}, {"vlrCorrecao", calculo.dblValCorrecao},
+                    {"vlrJurosAtraso", calculo.dblValJuroAtraso}, {"ValorMulta", calculo.dblValMulta}, {"txJuros", calculo.dblValTxJuros},
+                    {"txCorrecao", calculo.dblValTxCorrecao}, {"txMulta", calculo.dblValTxMulta}, {"txJurosAtra", calculo.dblValTxJuroAtra},
+                    {"vlrCorrecaoNObrig", calculo.dblValCorrecaoNObrig}, {"txCorrecaoNObrig", calculo.dblValTxCorrecaoNObrig}, {"vlrResiduo", calculo.dblValResiduo},
+                    {"vlrDescAdiantamento", calculo.dblValDescAdiantamento}, {"vlrCorrecaoAtra", calculo.dblValCorrecaoAtr}, {"txCorrecaoAtra", calculo.dblValTxCorrecaoAtr},
+                    {"vlrCorrecaoEmb", calculo.dblValCorrecaoEmb}, {"txCorrecaoEmb", calculo.dblValTxCorrecaoEmb}, {"vlrPrincReal", calculo.dblValPrincReal},
+                    {"vlrJurosReal", calculo.dblValJurosReal}, {"vlrTxBoleto", calculo.dblValTaxaBoleto}, {"vlrJurosAtraResiduo", calculo.dblValJurosAtrResiduo},
+                    {"vlrMultaResiduo", calculo.dblValMultaResiduo}, {"PeriodoAniversContr", calculo.blnPeriodoAniversContr.ToString()},
+                    {"TemIdxData_reaj", If(calculo.blnIndiceData, 1, 0)}}
+                For Each valor In valores
+                    If tabela.Columns.Contains(valor.Key) Then
+                        tabela.Columns(valor.Key).ReadOnly = False
+                        linha(valor.Key) = valor.Value
+                    End If
+                Next
+            Next
+        End Sub
+
     End Class
 
 End Namespace

@@ -17,6 +17,16 @@ Namespace Classes
 
         Public Property ItemProduto() As Integer
         ''' <summary>
+        ''' Description of the sheet line and its total costs by kind (labour, equipment, material,
+        ''' service, transport), as read for the export.
+        ''' </summary>
+        Public Property Descr_ins() As String
+        Public Property CustoTotMao() As Double
+        Public Property CustoTotEquip() As Double
+        Public Property CustoTotMat() As Double
+        Public Property CustoTotServ() As Double
+        Public Property CustoTotTrans() As Double
+        ''' <summary>
         ''' Define a data de inicio da planilha formatada
         ''' </summary>
         Public Property DIniFormatada() As Date

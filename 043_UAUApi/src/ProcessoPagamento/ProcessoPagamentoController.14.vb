@@ -491,7 +491,7 @@ Namespace ProcessoPagamento
                     textoHistorico = String.Concat($"Campo(s) alterado(s) no processo: - Identificação: processo {processo.Numero}, Obra {processo.Obra}", vbNewLine, vbNewLine)
                     msg = $"PROCESSO {processo.Numero}-{processo.Obra}".ToUpper()
                     Call geralAnexo.InserirComentario(GerAnexo.TipoComentario.Processo, msg, String.Concat(textoHistorico, msgCmp.ToString), DateTime.Now, usuario.ToUpper, processo.Empresa)
-                    Call geralAnexo.AtualizarVinculos(GerAnexo.TipoAnexo.Processo, msg, processo.Empresa)
+                    Call geralAnexo.AtualizarVinculos(GerAnexo.TipoAnexo.Comentario, msg, processo.Empresa)
                 End If
 
                 msgCmp.Clear()
@@ -1641,7 +1641,7 @@ Namespace ProcessoPagamento
                     textoHistorico = String.Concat($"Campo(s) alterado(s) na parcela pela API /ProcessoPagamento/ManutencaoProcesso: - Identificação: processo {processo.Numero}, Obra {processo.Obra}, parcela {processo.Parcela.Numero}", vbNewLine, vbNewLine)
                     msg = $"PROCESSO {processo.Numero}-{processo.Obra}".ToUpper()
                     Call geralAnexo.InserirComentario(GerAnexo.TipoComentario.Processo, msg, String.Concat(textoHistorico, msgCmp.ToString), DateTime.Now, usuario.ToUpper, processo.Empresa)
-                    Call geralAnexo.AtualizarVinculos(GerAnexo.TipoAnexo.Processo, msg, processo.Empresa)
+                    Call geralAnexo.AtualizarVinculos(GerAnexo.TipoAnexo.Comentario, msg, processo.Empresa)
                 End If
 
                 If flagTransactionAberta Then transMgr.CommitTransaction()

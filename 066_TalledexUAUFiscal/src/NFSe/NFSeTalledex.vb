@@ -367,8 +367,8 @@ Namespace NFSe
             Dim sPrefixoArquivoEnvio As String = ""
             Dim sPrefixoArquivoRetorno As String = ""
             Select Case ServicoExecucao
-                Case Fiscal.NFSe.ServicosNFSe.EnviarLoteRps,
-                     Fiscal.NFSe.ServicosNFSe.GerarNfse
+                Case Fiscal.NFSe.ServicosNFSe.CriarLoteRPS,
+                     Fiscal.NFSe.ServicosNFSe.CriarLoteRPS
                     ' More than one sent XML is named as GerarNfse, a single one as EnviarLoteRps.
                     ' The response name is chosen by its own count. A name is the prefix, a
                     ' 14-digit ddMMyyyyHHmmss stamp, the 1-based position and the municipality's
@@ -379,7 +379,7 @@ Namespace NFSe
                                      Date.Now.ToString("ddMMyyyyHHmmss")
                     sPrefixoArquivoRetorno = IIf(Municipio.ArquivoXMLDadosRetorno.Count > 1, "GerarNfseResposta_", "EnviarLoteRpsResposta_") & _
                                                 Date.Now.ToString("ddMMyyyyHHmmss")
-                Case Fiscal.NFSe.ServicosNFSe.ConsultarLoteRps
+                Case Fiscal.NFSe.ServicosNFSe.SituacaoLoteRPS
                     sPrefixoArquivoEnvio = "ConsultarSituacaoLoteRpsEnvio_" & Date.Now.ToString("ddMMyyyyHHmmss")
                     sPrefixoArquivoRetorno = "ConsultarSituacaoLoteRpsResposta_" & Date.Now.ToString("ddMMyyyyHHmmss")
                 Case Fiscal.NFSe.ServicosNFSe.ConsultarRps
@@ -391,7 +391,7 @@ Namespace NFSe
                 Case Fiscal.NFSe.ServicosNFSe.CancelarRps
                     sPrefixoArquivoEnvio = "CancelarNfseEnvio_" & Date.Now.ToString("ddMMyyyyHHmmss")
                     sPrefixoArquivoRetorno = "CancelarNfseResposta_" & Date.Now.ToString("ddMMyyyyHHmmss")
-                Case Fiscal.NFSe.ServicosNFSe.ConsultarLoteRpsComum
+                Case Fiscal.NFSe.ServicosNFSe.ConsultarLoteRPS
                     sPrefixoArquivoEnvio = "ConsultarLoteRpsEnvio_" & Date.Now.ToString("ddMMyyyyHHmmss")
                     sPrefixoArquivoRetorno = "ConsultarLoteRpsResposta_" & Date.Now.ToString("ddMMyyyyHHmmss")
                 Case Else

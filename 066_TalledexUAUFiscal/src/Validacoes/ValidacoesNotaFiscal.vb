@@ -445,7 +445,7 @@ Namespace Validacoes
                 Return ResultadoExecucao
             Else
                 'Caso o usuário não tenha permissão de fechamento, valida se a nota encontra-se em um período fechado.
-                If Not GerPermissoes.UsuarioPossuiPermissao(usuarioLogado, Empresa, "", "CLFECHANFE", EnumPermissaoUAU.Fechamento).TemPermissao Then
+                If Not GerPermissoes.UsuarioPossuiPermissao(usuarioLogado, Empresa, "", "CLFECHANFE", EnumPermissaoUAU.Emissao).TemPermissao Then
                     Resultado = ClasseFechamFiscal.FechouCaixaContabil(DataValidacao, 0, Empresa, DataValidacao, 0, 0, "", True)
                     If Not Resultado.Sucesso Then
                         ResultadoExecucao.AddMensagem(Resultado.Mensagem)

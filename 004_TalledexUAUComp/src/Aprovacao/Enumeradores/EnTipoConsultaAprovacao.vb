@@ -9,5 +9,7 @@ Public Enum EnTipoConsultaAprovacao
     Pendentes
     PendentesNaEstrutura
     Aprovados
+    ConsultaPorUsuario
+    ConsultaTodas
 End Enum
 End Namespace

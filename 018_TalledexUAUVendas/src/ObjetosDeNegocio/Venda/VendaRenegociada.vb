@@ -1128,7 +1128,7 @@ Public Class VendaRenegociada
 
             Using gerenciadorAnexos As New Comp.GerAnexo
                 Dim inconsistenciasAnexo As New List(Of String)
-                If Not (gerenciadorAnexos.ValidarRestOcorrenciaVinc(Comp.GerAnexo.EnumOcorrenciaRestricao.RenegociacaoDeVenda, String.Join(",", parcelasRenegociadas.Select(Function(pr) String.Format("'PARCVENDA {0}-{1}-{2}-{3}-{4}'", Me.Numero, pr.NumeroParcela, Me.Obra, pr.TipoParcela, pr.NumeroParcelaGeral))), Me.Empresa, inconsistenciasAnexo, True)) Then
+                If Not (gerenciadorAnexos.ValidarRestOcorrenciaVinc(Comp.GerAnexo.EnumOcorrenciaRestricao.BloqueiaRenegociacaoVenda, String.Join(",", parcelasRenegociadas.Select(Function(pr) String.Format("'PARCVENDA {0}-{1}-{2}-{3}-{4}'", Me.Numero, pr.NumeroParcela, Me.Obra, pr.TipoParcela, pr.NumeroParcelaGeral))), Me.Empresa, inconsistenciasAnexo, True)) Then
                     inconsistenciasAnexo.ForEach(Sub(o)
                                                      ' Positions 1, 4 and 3 hold parcela, parcela geral
                                                      ' and tipo in the key layout built above, 'PARCVENDA
@@ -1626,7 +1626,7 @@ Public Class VendaRenegociada
             Using gerenciadorAnexos As New Comp.GerAnexo
                 ' The key follows "VENDAS {venda}-{obra}", for example "VENDAS 42-A001", the same
                 ' layout used for the sale's comments.
-                If Not gerenciadorAnexos.ValidarRestOcorrenciaVinculo(Comp.GerAnexo.EnumOcorrenciaRestricao.RenegociacaoDeVenda, String.Format("VENDAS {0}-{1}", Me.Numero, Me.Obra), Me.Empresa) Then
+                If Not gerenciadorAnexos.ValidarRestOcorrenciaVinculo(Comp.GerAnexo.EnumOcorrenciaRestricao.BloqueiaRenegociacaoVenda, String.Format("VENDAS {0}-{1}", Me.Numero, Me.Obra), Me.Empresa, "") Then
                     _inconsistencias.Add(String.Format("{0}- A empresa [{1}], obra [{2}] da venda [{3}] não pode ser renegociada, existe restrição 12 - Bloqueia renegociação de venda.", "    ", Me.Empresa, Me.Obra, Me.Numero))
                 End If
             End Using
@@ -1710,7 +1710,7 @@ Public Class VendaRenegociada
                 Dim GerParametroCobranca As New Comp.GerParametroCobranca
                 Dim ParametroCobrancaObra As New Repositorio.ParametroCobranca
                 Dim numDoPadraoCobranca As Integer
-                ParametroCobrancaObra = GerParametroCobranca.ConsultaParametroCobrancaObra(Me.Empresa, Me.Obra, Comp.GerParametroCobranca.EnumParamObra.PadraoCobranca)
+                ParametroCobrancaObra = GerParametroCobranca.ConsultaParametroCobrancaObra(Me.Empresa, Me.Obra, Comp.GerParametroCobranca.EnumParamObra.Obra)
 
                 If Not ParametroCobrancaObra.DefaultView.EOF Then
                     numDoPadraoCobranca = ParametroCobrancaObra.Num_pcb
@@ -1761,7 +1761,7 @@ Public Class VendaRenegociada
     ''' </summary>
     Private Function ValidarRestricaoPessoas() As Boolean
         Using gerAnexos As New Comp.GerAnexo
-            Return gerAnexos.ValidarRestOcorrenciaVinculo(Comp.GerAnexo.EnumOcorrenciaRestricao.RenegociacaoDeVenda, String.Format("PESSOAS {0}", Me.ClientePrincipal))
+            Return gerAnexos.ValidarRestOcorrenciaVinculo(Comp.GerAnexo.EnumOcorrenciaRestricao.BloqueiaRenegociacaoVenda, String.Format("PESSOAS {0}", Me.ClientePrincipal), 0, "")
         End Using
     End Function
 

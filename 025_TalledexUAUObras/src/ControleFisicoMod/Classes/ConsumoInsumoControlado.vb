@@ -279,6 +279,9 @@ Public Class ConsumoInsumoControlado
             OrigemChamadaValue = value
         End Set
     End Property
+    ' Physical control number (NumCfo_icfo) and the new ABC item of a changed entry.
+    Property NumCfo() As Integer
+    Property NumIAbcNovo() As Integer
 End Class
 
 End Namespace

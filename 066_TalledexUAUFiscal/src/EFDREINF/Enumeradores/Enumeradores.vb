@@ -195,4 +195,20 @@ Namespace EFDREINF.Enumeradores
         Reabertura
     End Enum
 
+    ''' <summary>
+    ''' Who ran the process that wrote an event row (CodResProc_evtr). Return records written by
+    ''' the batch processing are the supplier's.
+    ''' </summary>
+    Public Enum EnResposavelProcesso
+        Fornecedor
+    End Enum
+
+    ''' <summary>
+    ''' How an event row came to be (ProcEmissao_evtr of the return records the program writes
+    ''' itself rather than sends).
+    ''' </summary>
+    Public Enum EnTipoEventoAutorizacao
+        ProcessoManual
+    End Enum
+
 End Namespace

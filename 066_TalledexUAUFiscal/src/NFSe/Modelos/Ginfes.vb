@@ -25,10 +25,10 @@ Namespace NFSe.Modelos
 
 #Region "Metodos Estados"
         Protected Overrides Function AssinarArquivoEnvio(QualServico As Fiscal.NFSe.ServicosNFSe) As Boolean
-            Dim XMLAssinador As New Utilitarios.Web.XML.XMLAssinador
+            Dim XMLAssinador As New Comp.Utilitarios.Web.XML.XMLAssinador
             Dim DocumentoXML As String = ""
             Dim ArquivoAssinado As String = ""
-            Dim X509Certificados As New Utilitarios.Certificado.x509.X509Certificados
+            Dim X509Certificados As New Comp.Utilitarios.Certificado.x509.X509Certificados
 
             Try
                 Select Case QualServico

@@ -144,7 +144,7 @@ Namespace NFSe.Modelos
                         ' Only the first XML of ArquivoXMLDadosEnvio is signed. The list is then
                         ' replaced by a new single-item list that holds the signed text.
                         arquivoLote = ArquivoXMLDadosEnvio(0)
-                        arquivoAssinado = xmlAssinador.AssinarElementoXMLRSA256(arquivoLote, CertificadoDigital,
+                        arquivoAssinado = xmlAssinador.AssinarElementoXMLRSASHA256Novo(arquivoLote, CertificadoDigital,
                                    "Rps", "InfDeclaracaoPrestacaoServico")
 
                         ' The lot is signed in two passes, and the order matters. Each Rps is
@@ -172,7 +172,7 @@ Namespace NFSe.Modelos
                         arquivoLote = ArquivoXMLDadosEnvio(0)
                         ' No Id attribute name is passed for the period query, unlike the lot and
                         ' cancellation requests.
-                        ArquivoXMLDadosEnvio = New List(Of String) From {xmlAssinador.AssinarElementoXMLRSA256(arquivoLote, CertificadoDigital, "ConsultarNfseServicoPrestadoEnvio", "Pedido")}
+                        ArquivoXMLDadosEnvio = New List(Of String) From {xmlAssinador.AssinarElementoXMLRSASHA256Novo(arquivoLote, CertificadoDigital, "ConsultarNfseServicoPrestadoEnvio", "Pedido")}
 
                     Case ServicosNFSe.ConsultarRPS
                         If Not PreparaCertificadoDigital() Then
@@ -180,7 +180,7 @@ Namespace NFSe.Modelos
                         End If
 
                         arquivoLote = ArquivoXMLDadosEnvio(0)
-                        ArquivoXMLDadosEnvio = New List(Of String) From {xmlAssinador.AssinarElementoXMLRSA256(arquivoLote, CertificadoDigital, "ConsultarNfseRpsEnvio", "Pedido")}
+                        ArquivoXMLDadosEnvio = New List(Of String) From {xmlAssinador.AssinarElementoXMLRSASHA256Novo(arquivoLote, CertificadoDigital, "ConsultarNfseRpsEnvio", "Pedido")}
 
                 End Select
             Catch ex As Exception

@@ -152,7 +152,7 @@ Namespace NFSe.Modelos
                 For Cont As Integer = 0 To ArquivoXMLDadosEnvio.Count - 1
                     Try
                         Select Case QualServico
-                            Case ServicosNFSe.CriarLoteRPS
+                            Case Fiscal.NFSe.ServicosNFSe.CriarLoteRPS
                                 ' Each document is replaced by its signed version in place. The
                                 ' signature covers the infDPS element, referenced through its Id
                                 ' attribute.
@@ -161,7 +161,7 @@ Namespace NFSe.Modelos
                                                                                                      "DPS",
                                                                                                      "infDPS",
                                                                                                      "Id")
-                            Case ServicosNFSe.CancelarRPS
+                            Case Fiscal.NFSe.ServicosNFSe.CancelarRPS
                                 ArquivoXMLDadosEnvio(Cont) = Assinar.AssinarElementoXMLRSASHA256Novo(ArquivoXMLDadosEnvio(Cont),
                                                                                                      CertificadoDigital,
                                                                                                      "pedRegEvento",
@@ -201,7 +201,7 @@ Namespace NFSe.Modelos
 
             Dim GWebServiceTalledex As New ServicosNFSeTalledex()
             Try
-                GWebServiceTalledex.ServicoExecutar = ServicosNFSe.CriarLoteRPS
+                GWebServiceTalledex.ServicoExecutar = Fiscal.NFSe.ServicosNFSe.CriarLoteRPS
                 Me.TotalExecucoes = 11
 
                 '=========================================================================

@@ -144,7 +144,7 @@ Namespace NFSe.Modelos
             ' carries on whatever this call returns.
             PreparaCertificadoDigital()
 
-            For Each NotaFiscal As NotaFiscal In TalledexServicos(0).EnviarLoteRPS.ListaRps
+            For Each NotaFiscal As Talledex.NotaFiscal In TalledexServicos(0).EnviarLoteRPS.ListaRps
                 ' Pending messages are gathered per note, keyed by company, control code and RPS
                 ' number. They are merged into the batch only when there are any.
                 mensagensNota = New MensagensNFSe(NotaFiscal.Empresa, NotaFiscal.CodigoControle, NotaFiscal.NumeroRPS)

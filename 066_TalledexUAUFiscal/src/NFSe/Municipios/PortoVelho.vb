@@ -53,7 +53,7 @@ Namespace NFSe.Municipios
             Dim oAssinador As New XMLAssinador()
             Dim ArquivoXmlAssinado As String = ""
             Dim ArquivoXmlAssinado2 As String = ""
-            Dim objCert As New Talledex.UAU.Comp.Utilitarios.Certificado.x509.X509Certificados()
+            Dim objCert As New Global.Talledex.UAU.Comp.Utilitarios.Certificado.x509.X509Certificados()
 
             Try
 

@@ -64,7 +64,7 @@ Namespace NFe.Estrutura
                     With DicionarioNotaFiscal.GetInstanceDicionarioNFe
                         Dim CancelarNFeEnvio As String = "envEvento"
                         .AddDicionario(CancelarNFeEnvio, "N", "idLote", "NumLote_nfle", False, Nothing)
-                        .CarregarTagPrincipal(CancelarNFeEnvio) = True
+                        .DicionarioTagConcluido(CancelarNFeEnvio) = True
                         .CarregarCamposDaTagNFeComDadosDoSistema(CancelarNFeEnvio, CancelarNFeEnvioValue, oNotaFiscal)
 
                         CancelarNFeEnvio = "infEvento"
@@ -72,12 +72,12 @@ Namespace NFe.Estrutura
                         .AddDicionario(CancelarNFeEnvio, "M", "CpfCnpj", "Emitente_CNPJ_NfEnd", False, Nothing)
                         .AddDicionario(CancelarNFeEnvio, "E", "CpfCnpjElementName", "Emitente_TipoPes_NfEnd", False, Nothing)
                         .AddDicionario(CancelarNFeEnvio, "N", "nSeqEvento", "NumSeqCancelamentoNFe_nfe", False, Nothing)
-                        .CarregarTagPrincipal(CancelarNFeEnvio) = True
+                        .DicionarioTagConcluido(CancelarNFeEnvio) = True
                         .CarregarCamposDaTagNFeComDadosDoSistema(CancelarNFeEnvio, Evento.infEvento, oNotaFiscal)
 
                         CancelarNFeEnvio = "detEvento"
                         .AddDicionario(CancelarNFeEnvio, "T", "nProt", "Protocolo_nfe", False, Nothing)
-                        .CarregarTagPrincipal(CancelarNFeEnvio) = True
+                        .DicionarioTagConcluido(CancelarNFeEnvio) = True
                         Evento.infEvento.detEventoSpecified = _
                         .CarregarCamposDaTagNFeComDadosDoSistema(CancelarNFeEnvio, Evento.infEvento.detEvento, oNotaFiscal)
                     End With

@@ -14,7 +14,7 @@ Public Class ItensNotaFiscal
 
     ''' <summary>
     ''' Registers, per tag name, the mapping from an XML element to a recordset column in the shared
-    ''' dictionary instance. Each tag is registered only once per instance, guarded by TagFoiGerada.
+    ''' dictionary instance. Each tag is registered only once per instance, guarded by DicionarioTagConcluido.
     ''' The letter codes and the trailing flag are read by DicionarioNotaFiscal.
     ''' </summary>
     Private Sub CarregarDicionarioTagICMS()
@@ -23,15 +23,15 @@ Public Class ItensNotaFiscal
         Dim nomeTag As String = ""
 
         nomeTag = "det"
-        If objDicionario.TagFoiGerada(nomeTag) = False Then
+        If objDicionario.DicionarioTagConcluido(nomeTag) = False Then
             objDicionario.AddDicionario(nomeTag, "T", "nItem", "Num_infp", False)
-            objDicionario.SetTagFoiGerado(nomeTag) = True
+            objDicionario.DicionarioTagConcluido(nomeTag) = True
         End If
 
         nomeTag = "prod"
         ' "prod" is removed before its check, unlike every other tag here.
         objDicionario.RemoverDicionario(nomeTag)
-        If objDicionario.TagFoiGerada(nomeTag) = False Then
+        If objDicionario.DicionarioTagConcluido(nomeTag) = False Then
             objDicionario.AddDicionario(nomeTag, "T", "cProd", "NumProd_infp", True)
             objDicionario.AddDicionario(nomeTag, "T", "cEAN", "CodigoEAN_infp", True)
             objDicionario.AddDicionario(nomeTag, "T", "xProd", "DescrProd_infp", True)
@@ -55,11 +55,11 @@ Public Class ItensNotaFiscal
             objDicionario.AddDicionario(nomeTag, "V", "vOutro", "ValDespAcess_infp", False)
             objDicionario.AddDicionario(nomeTag, "T", "CEST", "CEST_infp", False)
             objDicionario.AddDicionario(nomeTag, "T", "cBenef", "CodigoTbfi_infp", False)
-            objDicionario.SetTagFoiGerado(nomeTag) = True
+            objDicionario.DicionarioTagConcluido(nomeTag) = True
         End If
 
         nomeTag = "ICMS"
-        If objDicionario.TagFoiGerada(nomeTag) = False Then
+        If objDicionario.DicionarioTagConcluido(nomeTag) = False Then
             objDicionario.AddDicionario(nomeTag, "E", "orig", "OrigemProduto", False)
             objDicionario.AddDicionario(nomeTag, "E", "CST", "St_infpCst", False)
             objDicionario.AddDicionario(nomeTag, "E", "CSOSN", "CSOSN", False)
@@ -82,11 +82,11 @@ Public Class ItensNotaFiscal
             objDicionario.AddDicionario(nomeTag, "V", "vICMSSTRet", "ValICMSSub_infp", False)
             objDicionario.AddDicionario(nomeTag, "V", "pCredSN", "PorcCreditoSimplesNacional", False)
             objDicionario.AddDicionario(nomeTag, "V", "vCredICMSSN", "ValCreditoSimplesNacional", False)
-            objDicionario.SetTagFoiGerado(nomeTag) = True
+            objDicionario.DicionarioTagConcluido(nomeTag) = True
         End If
 
         nomeTag = "ICMSUFDest"
-        If objDicionario.TagFoiGerada(nomeTag) = False Then
+        If objDicionario.DicionarioTagConcluido(nomeTag) = False Then
             objDicionario.AddDicionario(nomeTag, "V", "vBCUFDest", "ValBaseICMSUFDest_infp", True)
             objDicionario.AddDicionario(nomeTag, "V", "pFCPUFDest", "pFCPUFDest", True)
             objDicionario.AddDicionario(nomeTag, "V", "pICMSUFDest", "PorcICMSUFDest_infp", True)
@@ -97,34 +97,34 @@ Public Class ItensNotaFiscal
             objDicionario.AddDicionario(nomeTag, "V", "vFCPUFDest", "vFCPUFDest", True)
             objDicionario.AddDicionario(nomeTag, "V", "vICMSUFDest", "ValICMSUFDest_infp", True)
             objDicionario.AddDicionario(nomeTag, "V", "vICMSUFRemet", "vICMSUFRemet", True)
-            objDicionario.SetTagFoiGerado(nomeTag) = True
+            objDicionario.DicionarioTagConcluido(nomeTag) = True
         End If
 
         nomeTag = "IPI"
-        If objDicionario.TagFoiGerada(nomeTag) = False Then
+        If objDicionario.DicionarioTagConcluido(nomeTag) = False Then
             objDicionario.AddDicionario(nomeTag, "E", "CST", "StIPI_infp", False)
             objDicionario.AddDicionario(nomeTag, "V", "vBC", "ValTotBaseIPI_infp", True)
             objDicionario.AddDicionario(nomeTag, "V", "pIPI", "PorcIPI_Infp", True)
             objDicionario.AddDicionario(nomeTag, "V", "vIPI", "ValTotIPI_infp", True)
-            objDicionario.SetTagFoiGerado(nomeTag) = True
+            objDicionario.DicionarioTagConcluido(nomeTag) = True
         End If
 
         nomeTag = "PIS"
-        If objDicionario.TagFoiGerada(nomeTag) = False Then
+        If objDicionario.DicionarioTagConcluido(nomeTag) = False Then
             objDicionario.AddDicionario(nomeTag, "E", "CST", "CSTPis_infp", False)
             objDicionario.AddDicionario(nomeTag, "V", "vBC", "ValBasePisDebito_infp", True)
             objDicionario.AddDicionario(nomeTag, "V", "pPIS", "PorcPisDebito_infp", True)
             objDicionario.AddDicionario(nomeTag, "V", "vPIS", "ValPisDebito_infp", True)
-            objDicionario.SetTagFoiGerado(nomeTag) = True
+            objDicionario.DicionarioTagConcluido(nomeTag) = True
         End If
 
         nomeTag = "COFINS"
-        If objDicionario.TagFoiGerada(nomeTag) = False Then
+        If objDicionario.DicionarioTagConcluido(nomeTag) = False Then
             objDicionario.AddDicionario(nomeTag, "E", "CST", "CSTCofins_infp", False)
             objDicionario.AddDicionario(nomeTag, "V", "vBC", "ValBaseCofinsDebito_infp", True)
             objDicionario.AddDicionario(nomeTag, "V", "pCOFINS", "PorcCofinsDebito_infp", True)
             objDicionario.AddDicionario(nomeTag, "V", "vCOFINS", "ValCofinsDebito_infp", True)
-            objDicionario.SetTagFoiGerado(nomeTag) = True
+            objDicionario.DicionarioTagConcluido(nomeTag) = True
         End If
 
         objDicionario = Nothing

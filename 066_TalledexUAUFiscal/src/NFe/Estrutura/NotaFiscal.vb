@@ -15,7 +15,7 @@ Namespace NFe.Estrutura
 
 #Region "Criar Dicionário"
         Private Sub CriarDicionarioDaNotaFiscalNFe()
-            ' Each tag is registered only once, because of the TagEstaCadastrada guard. If the
+            ' Each tag is registered only once, because of the DicionarioTagConcluido guard. If the
             ' same dictionary instance serves several notes, the mappings stay as the first
             ' registering instance left them. That includes the version-dependent date fields
             ' below.
@@ -23,15 +23,15 @@ Namespace NFe.Estrutura
             Dim TagXML As String = ""
 
             TagXML = "infNFe"
-            If Not DicionarioNFe.TagEstaCadastrada(TagXML) Then
+            If Not DicionarioNFe.DicionarioTagConcluido(TagXML) Then
                 ' Id also receives the bare key. The "NFe" prefix is added in
                 ' CarregarParticularidadesNFe, and only when Id was filled.
                 DicionarioNFe.AddDicionario(TagXML, "T"c, "Id", "ChaveNFe_nfe", False)
-                DicionarioNFe.Tag(TagXML) = True
+                DicionarioNFe.DicionarioTagConcluido(TagXML) = True
             End If
 
             TagXML = "ide"
-            If Not DicionarioNFe.TagEstaCadastrada(TagXML) Then
+            If Not DicionarioNFe.DicionarioTagConcluido(TagXML) Then
                 DicionarioNFe.AddDicionario(TagXML, "E"c, "cUF", "Emitente_UF_NfEnd", False)
                 DicionarioNFe.AddDicionario(TagXML, "N"c, "cNF", "Num_nf", False)
                 DicionarioNFe.AddDicionario(TagXML, "T"c, "natOp", "NaturezaOperacaoNFe_nfe", False)
@@ -55,12 +55,12 @@ Namespace NFe.Estrutura
                 ' down to the character at position 44.
                 DicionarioNFe.AddDicionario(TagXML, "T"c, "cDV", "ChaveNFe_nfe", False)
                 DicionarioNFe.AddDicionario(TagXML, "E"c, "indFinal", "ConsumidorFinal_nf", False)
-                DicionarioNFe.Tag(TagXML) = True
+                DicionarioNFe.DicionarioTagConcluido(TagXML) = True
 
             End If
 
             TagXML = "emit"
-            If Not DicionarioNFe.TagEstaCadastrada(TagXML) Then
+            If Not DicionarioNFe.DicionarioTagConcluido(TagXML) Then
                 DicionarioNFe.AddDicionario(TagXML, "M"c, "CpfCnpj", "Emitente_CNPJ_NfEnd", False)
                 DicionarioNFe.AddDicionario(TagXML, "E"c, "CpfCnpjElementName", "Emitente_TipoPes_NfEnd", False)
                 DicionarioNFe.AddDicionario(TagXML, "T"c, "xNome", "Emitente_Desc_emp", False)
@@ -70,11 +70,11 @@ Namespace NFe.Estrutura
                 DicionarioNFe.AddDicionario(TagXML, "N"c, "IEST", "IESubst_nf", False)
                 DicionarioNFe.AddDicionario(TagXML, "T"c, "CNAE", "CNAE_nf_Formatado", False)
                 DicionarioNFe.AddDicionario(TagXML, "E"c, "CRT", "CRT_nfe", False)
-                DicionarioNFe.Tag(TagXML) = True
+                DicionarioNFe.DicionarioTagConcluido(TagXML) = True
             End If
 
             TagXML = "enderEmit"
-            If Not DicionarioNFe.TagEstaCadastrada(TagXML) Then
+            If Not DicionarioNFe.DicionarioTagConcluido(TagXML) Then
                 DicionarioNFe.AddDicionario(TagXML, "T"c, "xLgr", "Emitente_Endereco_NfEnd", False)
                 DicionarioNFe.AddDicionario(TagXML, "T"c, "nro", "Emitente_NumEnd_NfEnd", False)
                 DicionarioNFe.AddDicionario(TagXML, "T"c, "xCpl", "Emitente_Compl_NfEnd", False)
@@ -86,12 +86,12 @@ Namespace NFe.Estrutura
                 DicionarioNFe.AddDicionario(TagXML, "E"c, "cPais", "Emitente_CodNacao", False)
                 DicionarioNFe.AddDicionario(TagXML, "E"c, "xPais", "Emitente_DescrNacao", False)
                 DicionarioNFe.AddDicionario(TagXML, "N"c, "fone", "Emitente_Fone_emp", False)
-                DicionarioNFe.Tag(TagXML) = True
+                DicionarioNFe.DicionarioTagConcluido(TagXML) = True
             End If
 
             TagXML = "dest"
             'CNPJ / CPF / idEstrangeiro
-            If Not DicionarioNFe.TagEstaCadastrada(TagXML) Then
+            If Not DicionarioNFe.DicionarioTagConcluido(TagXML) Then
                 DicionarioNFe.AddDicionario(TagXML, "M"c, "CpfCnpj", "Destinatario_CNPJ_NfEnd", False)
                 DicionarioNFe.AddDicionario(TagXML, "E"c, "CpfCnpjElementName", "Destinatario_TipoPes_NfEnd", False)
                 DicionarioNFe.AddDicionario(TagXML, "T"c, "xNome", "Destinatario_Nome_pes", False)
@@ -100,11 +100,11 @@ Namespace NFe.Estrutura
                 DicionarioNFe.AddDicionario(TagXML, "T"c, "ISUF", "Destinatario_InsSuframa_pj", False)
                 DicionarioNFe.AddDicionario(TagXML, "T"c, "email", "Destinatario_Email_pes", False)
                 DicionarioNFe.AddDicionario(TagXML, "E"c, "indIEDest", "TipoContribuinteICMS_nf", False)
-                DicionarioNFe.Tag(TagXML) = True
+                DicionarioNFe.DicionarioTagConcluido(TagXML) = True
             End If
 
             TagXML = "enderDest"
-            If Not DicionarioNFe.TagEstaCadastrada(TagXML) Then
+            If Not DicionarioNFe.DicionarioTagConcluido(TagXML) Then
                 DicionarioNFe.AddDicionario(TagXML, "T"c, "xLgr", "Destinatario_Endereco_NfEnd", False)
                 DicionarioNFe.AddDicionario(TagXML, "T"c, "nro", "Destinatario_NumEnd_NfEnd", False)
                 DicionarioNFe.AddDicionario(TagXML, "T"c, "xCpl", "Destinatario_Compl_NfEnd", False)
@@ -115,11 +115,11 @@ Namespace NFe.Estrutura
                 DicionarioNFe.AddDicionario(TagXML, "T"c, "xMun", "Destinatario_Cidade_NfEnd", False)
                 DicionarioNFe.AddDicionario(TagXML, "E"c, "UF", "Destinatario_UF_NfEnd", False)
                 DicionarioNFe.AddDicionario(TagXML, "M"c, "CEP", "Destinatario_CEP_NfEnd", False)
-                DicionarioNFe.Tag(TagXML) = True
+                DicionarioNFe.DicionarioTagConcluido(TagXML) = True
             End If
 
             TagXML = "retirada"
-            If Not DicionarioNFe.TagEstaCadastrada(TagXML) Then
+            If Not DicionarioNFe.DicionarioTagConcluido(TagXML) Then
                 DicionarioNFe.AddDicionario(TagXML, "M"c, "CpfCnpj", "Retirada_CNPJ_NfEnd", False)
                 DicionarioNFe.AddDicionario(TagXML, "E"c, "CpfCnpjElementName", "Retirada_TipoPes_NfEnd", False)
                 DicionarioNFe.AddDicionario(TagXML, "T"c, "xLgr", "Retirada_Endereco_NfEnd", False)
@@ -130,11 +130,11 @@ Namespace NFe.Estrutura
                 DicionarioNFe.AddDicionario(TagXML, "T"c, "xMun", "Retirada_Cidade_NfEnd", False)
                 DicionarioNFe.AddDicionario(TagXML, "E"c, "UF", "Retirada_UF_NfEnd", False)
 
-                DicionarioNFe.Tag(TagXML) = True
+                DicionarioNFe.DicionarioTagConcluido(TagXML) = True
             End If
 
             TagXML = "entrega"
-            If Not DicionarioNFe.TagEstaCadastrada(TagXML) Then
+            If Not DicionarioNFe.DicionarioTagConcluido(TagXML) Then
                 DicionarioNFe.AddDicionario(TagXML, "M"c, "CpfCnpj", "Entrega_CNPJ_NfEnd", False)
                 DicionarioNFe.AddDicionario(TagXML, "E"c, "CpfCnpjElementName", "Entrega_TipoPes_NfEnd", False)
                 DicionarioNFe.AddDicionario(TagXML, "T"c, "xLgr", "Entrega_Endereco_NfEnd", False)
@@ -145,11 +145,11 @@ Namespace NFe.Estrutura
                 DicionarioNFe.AddDicionario(TagXML, "T"c, "xMun", "Entrega_Cidade_NfEnd", False)
                 DicionarioNFe.AddDicionario(TagXML, "E"c, "UF", "Entrega_UF_NfEnd", False)
 
-                DicionarioNFe.Tag(TagXML) = True
+                DicionarioNFe.DicionarioTagConcluido(TagXML) = True
             End If
 
             TagXML = "ICMSTot"
-            If Not DicionarioNFe.TagEstaCadastrada(TagXML) Then
+            If Not DicionarioNFe.DicionarioTagConcluido(TagXML) Then
                 DicionarioNFe.AddDicionario(TagXML, "V"c, "vBC", "ValBaseIcms_nftp", True)
                 DicionarioNFe.AddDicionario(TagXML, "V"c, "vICMS", "ValIcms_nftp", True)
                 DicionarioNFe.AddDicionario(TagXML, "V"c, "vICMSDeson", "ValCMSDesonerado_nftp", True)
@@ -172,23 +172,23 @@ Namespace NFe.Estrutura
                 DicionarioNFe.AddDicionario(TagXML, "V"c, "vFCPUFDest", "vFCPUFDestTotal", True)
                 DicionarioNFe.AddDicionario(TagXML, "V"c, "vICMSUFRemet", "vICMSUFRemetTotal", True)
 
-                DicionarioNFe.Tag(TagXML) = True
+                DicionarioNFe.DicionarioTagConcluido(TagXML) = True
             End If
 
             TagXML = "infAdic"
-            If Not DicionarioNFe.TagEstaCadastrada(TagXML) Then
+            If Not DicionarioNFe.DicionarioTagConcluido(TagXML) Then
                 DicionarioNFe.AddDicionario(TagXML, "T"c, "infCpl", "Obs_nf", False)
 
-                DicionarioNFe.Tag(TagXML) = True
+                DicionarioNFe.DicionarioTagConcluido(TagXML) = True
             End If
 
             TagXML = "transp"
-            If Not DicionarioNFe.TagEstaCadastrada(TagXML) Then
+            If Not DicionarioNFe.DicionarioTagConcluido(TagXML) Then
                 DicionarioNFe.AddDicionario(TagXML, "E"c, "modFrete", "Frete_nft", False)
             End If
 
             TagXML = "transporta"
-            If Not DicionarioNFe.TagEstaCadastrada(TagXML) Then
+            If Not DicionarioNFe.DicionarioTagConcluido(TagXML) Then
                 DicionarioNFe.AddDicionario(TagXML, "T"c, "xNome", "Transporte_Nome_pes", False)
                 DicionarioNFe.AddDicionario(TagXML, "E"c, "CpfCnpjElementName", "Transporte_Tipo_pes", False)
                 DicionarioNFe.AddDicionario(TagXML, "T"c, "CpfCnpj", "Transporte_Cpf_pes", False)
@@ -200,7 +200,7 @@ Namespace NFe.Estrutura
 
 
             TagXML = "ISSQNtot"
-            If Not DicionarioNFe.TagEstaCadastrada(TagXML) Then
+            If Not DicionarioNFe.DicionarioTagConcluido(TagXML) Then
                 DicionarioNFe.AddDicionario(TagXML, "V"c, "vServ", "ISSQNTotValTotal", True)
                 DicionarioNFe.AddDicionario(TagXML, "V"c, "vBC", "ISSQNTotValBaseISS", True)
                 DicionarioNFe.AddDicionario(TagXML, "V"c, "vISS", "ISSQNTotValISS", True)
@@ -210,11 +210,11 @@ Namespace NFe.Estrutura
                 DicionarioNFe.AddDicionario(TagXML, "V"c, "vDeducao", "ISSQNTotValDeducoes", False)
                 DicionarioNFe.AddDicionario(TagXML, "V"c, "vDescIncond", "ISSQNTotValDesc", False)
                 DicionarioNFe.AddDicionario(TagXML, "V"c, "vISSRet", "ISSQNTotValISSRetido", False)
-                DicionarioNFe.Tag(TagXML) = True
+                DicionarioNFe.DicionarioTagConcluido(TagXML) = True
             End If
 
             TagXML = "retTrib"
-            If Not DicionarioNFe.TagEstaCadastrada(TagXML) Then
+            If Not DicionarioNFe.DicionarioTagConcluido(TagXML) Then
                 DicionarioNFe.AddDicionario(TagXML, "V"c, "vRetPIS", "ValPIS_nfts", False)
                 DicionarioNFe.AddDicionario(TagXML, "V"c, "vRetCOFINS", "ValCOFINS_nfts", False)
                 DicionarioNFe.AddDicionario(TagXML, "V"c, "vRetCSLL", "ValCSSL_nfts", False)
@@ -223,11 +223,11 @@ Namespace NFe.Estrutura
                 DicionarioNFe.AddDicionario(TagXML, "V"c, "vBCRetPrev", "ValBaseCalculoINSS_nfts", False)
                 DicionarioNFe.AddDicionario(TagXML, "V"c, "vRetPrev", "ValINSS_nfts", False)
 
-                DicionarioNFe.Tag(TagXML) = True
+                DicionarioNFe.DicionarioTagConcluido(TagXML) = True
             End If
 
             TagXML = "detPag"
-            If Not DicionarioNFe.TagEstaCadastrada(TagXML) Then
+            If Not DicionarioNFe.DicionarioTagConcluido(TagXML) Then
                 DicionarioNFe.AddDicionario(TagXML, "E"c, "indPag", "IndPag_nf", False)
                 DicionarioNFe.AddDicionario(TagXML, "T"c, "tPag", "MeioPagamento_nf", False)
                 DicionarioNFe.AddDicionario(TagXML, "T"c, "xPag", "DescrMeioPagamento_nf", False)
@@ -235,17 +235,17 @@ Namespace NFe.Estrutura
                 ' when tPag is "90".
                 DicionarioNFe.AddDicionario(TagXML, "V"c, "vPag", "ValTotalNF", True)
 
-                DicionarioNFe.Tag(TagXML) = True
+                DicionarioNFe.DicionarioTagConcluido(TagXML) = True
             End If
 
             TagXML = "infRespTec"
-            If Not DicionarioNFe.TagEstaCadastrada(TagXML) Then
+            If Not DicionarioNFe.DicionarioTagConcluido(TagXML) Then
                 DicionarioNFe.AddDicionario(TagXML, "T"c, "CNPJ", "cnpjSoftHouse", False)
                 DicionarioNFe.AddDicionario(TagXML, "T"c, "xContato", "nmCont", False)
                 DicionarioNFe.AddDicionario(TagXML, "T"c, "email", "email", False)
                 DicionarioNFe.AddDicionario(TagXML, "T"c, "fone", "telefone", False)
 
-                DicionarioNFe.Tag(TagXML) = True
+                DicionarioNFe.DicionarioTagConcluido(TagXML) = True
             End If
         End Sub
 #End Region

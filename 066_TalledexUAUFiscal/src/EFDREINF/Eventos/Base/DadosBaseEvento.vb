@@ -100,6 +100,10 @@ Namespace EFDREINF.Eventos.Base
         Public Property CnpjPrestadorTomador As String
 
         Public Property AtualizarEvento As Boolean
+        ''' <summary>
+        ''' True when the company's registration is replicated to its branches (X), False when not (Y).
+        ''' </summary>
+        Public Property ReplicarInscricao As Boolean
 
 #Region "R-1060"
         Public Property IndDesoneracaoFolhaCPRB As Byte

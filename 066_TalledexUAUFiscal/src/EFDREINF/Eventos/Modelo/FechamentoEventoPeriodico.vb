@@ -222,7 +222,7 @@ Namespace EFDREINF.Eventos.Modelo
         ''' </summary>
         Public Function ConsultarInformacoesFechamento() As UAUADODB.Recordset
             Dim sql As New Text.StringBuilder
-            Dim EventoPendente As New EventoPendente
+            Dim EventoPendente As New Repositorio.EventoPendente
             Dim InfosFechamento As New Dictionary(Of String, String)
 
             Try

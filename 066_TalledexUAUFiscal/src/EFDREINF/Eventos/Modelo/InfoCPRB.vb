@@ -129,7 +129,7 @@ Namespace EFDREINF.Eventos.Modelo
         ''' <returns>retorna o objeto preenchido para geração do xml</returns>
         Public Overrides Function RetornarEventoPreenchido(ByVal evento As Repositorio.EventoREINFInfo) As Object
             Try
-                Dim infCPRB As New Reinf With {.evtCPRBSpecified = True}
+                Dim infCPRB As New Classes.InfoCPRB.Reinf With {.evtCPRBSpecified = True}
 
                 ' A stored event is reloaded by its number, but the caller's IdRegistro_evtr
                 ' overwrites the loaded one. That id is what PreencherTagContribuinte receives

@@ -113,7 +113,7 @@ Namespace EFDREINF.Eventos.Modelo
         ''' </summary>
         Public Overrides Function RetornarEventoPreenchido(evento As EventoREINFInfo) As Object
             Try
-                Dim _Evento = New Reinf
+                Dim _Evento = New Classes.PagtoBeneficiarioPF.Reinf
 
                 ' A positive NumEvento_evtr means the event is stored, so its saved data is
                 ' reloaded from the repository.

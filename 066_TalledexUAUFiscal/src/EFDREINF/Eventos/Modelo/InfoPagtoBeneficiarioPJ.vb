@@ -136,7 +136,7 @@ Namespace EFDREINF.Eventos.Modelo
         ''' </summary>
         Public Overrides Function RetornarEventoPreenchido(evento As EventoREINFInfo) As Object
             Try
-                Dim EVT As Reinf = New Reinf()
+                Dim EVT As Classes.PagtoBeneficiarioPJ.Reinf = New Classes.PagtoBeneficiarioPJ.Reinf()
                 Dim eventoRepo As EventoREINF
 
                 'Carrega o evento retido na base

@@ -130,7 +130,7 @@ Partial Public Class InfoServPrest
 
 
         Try
-            Dim dest As New Reinf
+            Dim dest As New Classes.PrestadorServicos.Reinf
 
             ' Marks evtServPrest as present so the XML serializer writes that element.
             dest.evtServPrestSpecified = True

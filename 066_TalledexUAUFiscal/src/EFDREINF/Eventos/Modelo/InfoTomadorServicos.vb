@@ -111,7 +111,7 @@ Public Class InfoTomadorServicos
         Try
             ' evtServTomSpecified marks the evtServTom element as present, which is needed for the
             ' event body to be serialized.
-            Dim reinf As New Reinf() With {.evtServTomSpecified = True}
+            Dim reinf As New Classes.TomadorServicos.Reinf() With {.evtServTomSpecified = True}
 
             Dim oEventoReinf As EventoREINF
             ' A stored event number means the record is reloaded from the database and replaces

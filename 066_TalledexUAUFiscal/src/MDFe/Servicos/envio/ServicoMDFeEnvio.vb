@@ -163,7 +163,7 @@ Namespace MDFe.Servicos.envio
                     "Protocolo: " & retornoManifesto.protMDFe.infProt.nProt & vbNewLine &
                     "Data: " & retornoManifesto.protMDFe.infProt.dhRecbto.ToString("dd/MM/yyyy HH:mm")
 
-                    gerenciadoraMDFe.PreencherManifestoRecebimento(InstanciaTransmissao.InfoManifesto, StatusManifesto.Autorizado, retornoManifesto.protMDFe.infProt.nProt, String.Empty)
+                    gerenciadoraMDFe.PreencherManifestoRecebimento(InstanciaTransmissao.InfoManifesto, EnSituacaoManifesto.Autorizado, retornoManifesto.protMDFe.infProt.nProt, String.Empty)
 
                 ElseIf retornoManifesto.xMotivoSpecified Then
 
@@ -175,7 +175,7 @@ Namespace MDFe.Servicos.envio
                                                                     "Mensagem: " & retornoManifesto.xMotivo & vbNewLine &
                                                                     "Data: " & Date.Now.ToString("dd/MM/yyyy HH:mm")
 
-                    gerenciadoraMDFe.PreencherManifestoRecebimento(InstanciaTransmissao.InfoManifesto, StatusManifesto.ReprovadoEnvio, String.Empty, String.Empty)
+                    gerenciadoraMDFe.PreencherManifestoRecebimento(InstanciaTransmissao.InfoManifesto, EnSituacaoManifesto.Rejeitado, String.Empty, String.Empty)
 
 
                 Else
