@@ -1,7 +1,3 @@
-Imports System.IO
-Imports System.Xml
-Imports System.Xml.Serialization
-
 Namespace My.Resources
 
     ''' <summary>
@@ -14,23 +10,9 @@ Namespace My.Resources
         ''' <summary>Schema of the payment process import (root ProcessoPagamentoIntegracao).</summary>
         Friend Shared ReadOnly Property ProcPagamentoXSD As String
             Get
-                Return EsquemaDaClasse(GetType(ImportaDados.ProcessoPagamentoIntegracao))
+                Return Talledex.UAU.Comp.Utilitarios.Web.XML.XMLSerializador.EsquemaDaClasse(GetType(ImportaDados.ProcessoPagamentoIntegracao))
             End Get
         End Property
-
-        Private Shared Function EsquemaDaClasse(tipo As Type) As String
-            Dim esquemas As New XmlSchemas
-            Dim exportador As New XmlSchemaExporter(esquemas)
-            exportador.ExportTypeMapping(New XmlReflectionImporter().ImportTypeMapping(tipo))
-
-            ' No declaration: the caller reads the text back as UTF-8 bytes.
-            Using texto As New StringWriter
-                Using escritor As XmlWriter = XmlWriter.Create(texto, New XmlWriterSettings With {.OmitXmlDeclaration = True})
-                    esquemas(0).Write(escritor)
-                End Using
-                Return texto.ToString
-            End Using
-        End Function
 
     End Class
 

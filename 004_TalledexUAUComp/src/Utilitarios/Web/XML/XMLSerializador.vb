@@ -252,6 +252,23 @@ Public Class XMLSerializador
     End Function
 
     ''' <summary>
+    ''' The XML schema of a class as XmlSerializer maps it, with no declaration (callers read the
+    ''' text back as UTF-8 bytes): a document passes it when XmlSerializer can read it into the class.
+    ''' </summary>
+    Public Shared Function EsquemaDaClasse(tipo As Type) As String
+        Dim esquemas As New XmlSchemas
+        Dim exportador As New XmlSchemaExporter(esquemas)
+        exportador.ExportTypeMapping(New XmlReflectionImporter().ImportTypeMapping(tipo))
+
+        Using texto As New StringWriter
+            Using escritor As XmlWriter = XmlWriter.Create(texto, New XmlWriterSettings With {.OmitXmlDeclaration = True})
+                esquemas(0).Write(escritor)
+            End Using
+            Return texto.ToString
+        End Using
+    End Function
+
+    ''' <summary>
     ''' Returns the XML as a string whose declaration states utf-8 rather than utf-16.
     ''' </summary>
     Public Function SerializarUTF8(ByVal ClasseSerializavel As Object) As String
