@@ -162,6 +162,8 @@ Public Class Enumeradores
         Numerico
         [Data]
         VerdadeiroOuFalso
+        ' Only the length (tamCampo) and the allowed content are checked.
+        Tamanho
     End Enum
 #End Region
 

@@ -63,6 +63,19 @@ Public Class Arquivo
         GC.SuppressFinalize(Me)
     End Sub
 
+    ''' <summary>
+    ''' Lines of the file last read by LerArquivo, in file order.
+    ''' </summary>
+    Public Property ListaConteudo As List(Of String) = New List(Of String)
+
+    ''' <summary>
+    ''' Reads the text file at caminhoArquivo into ListaConteudo, one entry per line. Blank lines
+    ''' are left out, so a trailing empty line does not take the trailer's place.
+    ''' </summary>
+    Public Sub LerArquivo(caminhoArquivo As String)
+        ListaConteudo = IO.File.ReadAllLines(caminhoArquivo, Text.Encoding.Default).Where(Function(linha) linha.Trim.Length > 0).ToList()
+    End Sub
+
 #End Region
 
 End Class

@@ -18,6 +18,11 @@ Public Enum EnTipoAprovacaoDepto
     'Tarefa Delphi: 61678
     '</summary>
     FaturamentoDireto
+    ''' <summary>
+    ''' Accounting closing (11, the next free value): its controls skip the deletion of pending
+    ''' approvals.
+    ''' </summary>
+    FechamentoContabil
 End Enum
 
 Public Enum EnTipoAprovacao

@@ -11,4 +11,5 @@ Public Enum EnumPermissaoUAU
     Exclusao = 32
     Autorizacao_Aprovacao = 64
     Coordenador = 128
+    Executar = 256
 End Enum

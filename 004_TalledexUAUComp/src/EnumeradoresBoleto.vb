@@ -125,6 +125,8 @@ Public Class EnumeradoresBoleto
     Public Enum TipoBoleto
         Venda = 0
         Proposta = 1
+        Titulo = 2
+        Baixa_AR = 3
     End Enum
 
     Public Enum TipoAgrupamento
@@ -133,7 +135,7 @@ Public Class EnumeradoresBoleto
     End Enum
 
     ''' <summary>
-    ''' Reasons run from 0 to 26 without gaps; a new reason takes 27.
+    ''' Reasons run from 0 to 27 without gaps; a new reason takes 28.
     ''' </summary>
     Public Enum OcorrenciaExclusaoBoleto
         EmitidoParaBanco = 0
@@ -163,6 +165,7 @@ Public Class EnumeradoresBoleto
         ExcluidoPelaGeracaoDeBoletoAPI = 24
         ExcluidoPelaAlteracaoDeValor = 25
         ExcluidoPelaAPIExclusaoDeBoletos = 26
+        DesvincularSelecao = 27
     End Enum
 
     Public Enum EnumOrigemExclusaoBoleto

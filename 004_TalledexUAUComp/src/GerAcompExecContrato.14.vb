@@ -499,7 +499,7 @@ Partial Public Class GerAcompExecContrato
             If itensVinculo.Count = 0 Then Return Nothing
 
             Dim listaVinculo = (From c1 In itensVinculo
-                                Where c1.itemServ = acompanhamento.Item_aec
+                                Where c1.ItemServ_icv = acompanhamento.Item_aec
                                 Select c1).ToList
 
             'Caso o item do contrato não esteja na lista de itens vinculados, retornar nothing
@@ -600,14 +600,14 @@ Partial Public Class GerAcompExecContrato
                             resultado.AddMensagem("A quantidade aplicada não pode ser maior que o saldo do item de material.")
                             resultado.AddMensagem(String.Format("Item de material: {0}", itemMaterial.item))
                             resultado.AddMensagem(String.Format("Quantidade aplicada: {0}", aplicacaoMaterial(itemMaterial.item)))
-                            resultado.AddMensagem(String.Format("Saldo do item de material: {0}", Format(itemMaterial.saldo, precoMascara)))
+                            resultado.AddMensagem(String.Format("Saldo do item de material: {0}", Strings.Format(itemMaterial.saldo, precoMascara)))
                             resultado.AddMensagem(" ")
 
                             'Verificar se a quantidade aplicada somada é maior que a quantidade acompanhada
                         ElseIf somaQtdeAplicadas > acompanhamento.QtdeAcomp_aec Then
                             resultado.AddMensagem("A quantidade total aplicada nos itens de material não pode ser maior que a quantidade acompanhada do item de serviço.")
-                            resultado.AddMensagem(String.Format("Quantidade total aplicada: {0}", Format(somaQtdeAplicadas, qtdeMascara)))
-                            resultado.AddMensagem(String.Format("Quantidade acompanhada do item de serviço: {0}", Format(acompanhamento.QtdeAcomp_aec, qtdeMascara)))
+                            resultado.AddMensagem(String.Format("Quantidade total aplicada: {0}", Strings.Format(somaQtdeAplicadas, qtdeMascara)))
+                            resultado.AddMensagem(String.Format("Quantidade acompanhada do item de serviço: {0}", Strings.Format(acompanhamento.QtdeAcomp_aec, qtdeMascara)))
                             resultado.AddMensagem(" ")
 
                             'Aplicar Material

@@ -250,7 +250,7 @@ ByVal Sequencia_aec As String
                 End If
 
                 If Not String.IsNullOrEmpty(sequencia.Trim) AndAlso
-                   tipoItemAcomp = TipoItemAcompanhamento.Principal AndAlso
+                   tipoItemAcomp = TipoItemAcompanhamento.Pai AndAlso
                    sequencia.Trim <> "0" Then
                     listaDeParam.Add(_AcompExecContrato.Parameters.Sequencia_aec, sequencia.Trim)
                     .AppendFormat("AND {0} LIKE {1} + '%' ", Fields.Sequencia_aec, _AcompExecContrato.Parameters.Sequencia_aec.Name)
@@ -352,7 +352,7 @@ ByVal Sequencia_aec As String
 
 
                 If Not String.IsNullOrEmpty(sequencia.Trim) AndAlso
-                   tipoItemAcomp = TipoItemAcompanhamento.Principal AndAlso
+                   tipoItemAcomp = TipoItemAcompanhamento.Pai AndAlso
                    sequencia.Trim <> "0" Then
                     listaDeParam.Add(_AcompExecContrato.Parameters.Sequencia_aec, sequencia.Trim)
                     .AppendFormat("AND {0} LIKE {1} + '%' ", Fields.Sequencia_aec, _AcompExecContrato.Parameters.Sequencia_aec.Name)

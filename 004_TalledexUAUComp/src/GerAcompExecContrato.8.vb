@@ -378,10 +378,10 @@ Partial Public Class GerAcompExecContrato
             'Validando a quantidade a ser gerada
             If deveGravarAcompVincPl Then
                 Dim qtde As Double
-                ' Only Incluir and Alterar are validated here; any other action returns the
+                ' Only Inserir and Alterar are validated here; any other action returns the
                 ' initial valid result.
                 Select Case tpAcaoAcomp
-                    Case Enumeradores.AcaoRegistro.Incluir, Enumeradores.AcaoRegistro.Alterar
+                    Case Enumeradores.AcaoRegistro.Inserir, Enumeradores.AcaoRegistro.Alterar
                         ' numPerson and qtdAcompUnid default to Nothing, which is 0 for these
                         ' types. With no custom unit, the record's own QtdeAcomp_aec is validated
                         ' instead.

@@ -229,9 +229,9 @@ Partial Public Class GerAcompExecContrato
                 ' An omitted or non-positive qtdAcompUnid falls back to the entry's own quantity.
                 ' In both cases the value is rounded to the contract's quantity decimals.
                 If qtdAcompUnid <= 0 Then
-                    .Qtde_aec = Dbl(Format(acomp.QtdeAcomp_aec, "N" & casaDecContrato.Qtde))
+                    .Qtde_aec = Dbl(Strings.Format(acomp.QtdeAcomp_aec, "N" & casaDecContrato.Qtde))
                 Else
-                    .Qtde_aec = Dbl(Format(qtdAcompUnid, "N" & casaDecContrato.Qtde))
+                    .Qtde_aec = Dbl(Strings.Format(qtdAcompUnid, "N" & casaDecContrato.Qtde))
                 End If
 
                 .Status_aec = acomp.Status_aec
@@ -322,7 +322,7 @@ Partial Public Class GerAcompExecContrato
 
             ' Rounds to the contract's quantity decimals before comparing. Example: with 2
             ' decimals, 3.14159 becomes 3.14.
-            qtdAcompUnitEquip = Dbl(Format(qtdAcompUnitEquip, "N" & casaDecContrato.Qtde))
+            qtdAcompUnitEquip = Dbl(Strings.Format(qtdAcompUnitEquip, "N" & casaDecContrato.Qtde))
 
             ' The still-missing quantity is stored on the entry before any cap is applied.
             acomp.QtdeFaltaAcomp_aec = CDec(qtdItemCont - qtdAcompanhadaItensCont)

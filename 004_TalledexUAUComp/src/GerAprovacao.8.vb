@@ -102,17 +102,17 @@ Partial Public Class GerAprovacao
 
                                 Select Case .Tipo_ApEmp
 
-                                    Case EnTipoAprovacaoDepto.Contratos
+                                    Case EnTipoAprovacaoDepto.ContratoServMat
                                         resultado = ExcluirAprovacaoNaoConcluidaPorObra(EnTipoAprovacao.Contrato, item.empresa, item.obra)
 
-                                    Case EnTipoAprovacaoDepto.PedidoDeCompra
+                                    Case EnTipoAprovacaoDepto.PedidoCompra
                                         resultado = ExcluirAprovacaoNaoConcluidaPorObra(EnTipoAprovacao.PedidoDeCompraMaterial, item.empresa, item.obra)
                                         resultado = ExcluirAprovacaoNaoConcluidaPorObra(EnTipoAprovacao.PedidoDeCompraServico, item.empresa, item.obra)
 
                                     Case EnTipoAprovacaoDepto.Medicao
                                         resultado = ExcluirAprovacaoNaoConcluidaPorObra(EnTipoAprovacao.Medicao, item.empresa, item.obra)
 
-                                    Case EnTipoAprovacaoDepto.Simulacao
+                                    Case EnTipoAprovacaoDepto.SimulacaoCompra
                                         resultado = ExcluirAprovacaoNaoConcluidaPorObra(EnTipoAprovacao.Simulacao, item.empresa, item.obra)
 
                                     Case EnTipoAprovacaoDepto.Planejamento
@@ -128,7 +128,7 @@ Partial Public Class GerAprovacao
                                     Case EnTipoAprovacaoDepto.PedidoExtrapolado
                                         resultado = ExcluirAprovacaoNaoConcluidaPorObra(EnTipoAprovacao.PedidoExtrapolado, item.empresa, item.obra)
 
-                                    Case EnTipoAprovacaoDepto.Requisicao
+                                    Case EnTipoAprovacaoDepto.RequisicaoCompra
                                         resultado = ExcluirAprovacaoNaoConcluidaPorObra(EnTipoAprovacao.RequisicaoCompra, item.empresa, item.obra)
 
                                     Case EnTipoAprovacaoDepto.FechamentoCompra
@@ -296,7 +296,7 @@ Partial Public Class GerAprovacao
             End If
 
             ' Purchase simulation controls may only exist at company level.
-            If (tipoAprovacao = EnTipoAprovacaoDepto.Simulacao And Not obra = "") Then
+            If (tipoAprovacao = EnTipoAprovacaoDepto.SimulacaoCompra And Not obra = "") Then
                 resultado.AddMensagem("     " & "Tipo 3 - Simulação de compra, não é permitido gerar controle de aprovação por obra. " & vbNewLine & vbNewLine)
                 resultado.Sucesso = False
             End If

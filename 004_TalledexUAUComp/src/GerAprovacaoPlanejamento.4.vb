@@ -438,4 +438,26 @@ Partial Public Class GerAprovacaoPlanejamento
         End Try
     End Function
 
+    ''' <summary>
+    ''' Resets the approval selection (SelecaoAprovacao_isap = 0) of the items of the company's
+    ''' planning approval requests, as when the items were first recorded.
+    ''' </summary>
+    Public Function AlterarSelecaoAprovacaoItem(ByVal empresa As Integer) As ResultadoExecucao
+        Dim Resultado As New ResultadoExecucao
+        Dim objSolicitacao As New ItensSolicitacaoAprovacaoPlanejamento
+        Dim params As New System.Collections.Specialized.ListDictionary
+        Try
+            Resultado.Sucesso = False
+            params.Add(SolicitacaoAprovacaoPlanejamento.Parameters.Empresa_sap, empresa)
+            objSolicitacao.ExecuteSql("UPDATE ItensSolicitacaoAprovacaoPlanejamento SET SelecaoAprovacao_isap = 0 " &
+                                      "FROM ItensSolicitacaoAprovacaoPlanejamento " &
+                                      "INNER JOIN SolicitacaoAprovacaoPlanejamento ON Num_sap = NumSap_isap " &
+                                      "WHERE Empresa_sap = @Empresa_sap", params)
+            Resultado.Sucesso = True
+            Return Resultado
+        Catch ex As Exception
+            Throw
+        End Try
+    End Function
+
 End Class

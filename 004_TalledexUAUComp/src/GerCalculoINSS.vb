@@ -202,4 +202,22 @@ Public Class GerCalculoINSS
     End Sub
 #End Region
 
+    ''' <summary>
+    ''' The rate for a base with no income from other employers.
+    ''' </summary>
+    Public ReadOnly Property GetAliquota(ByVal tipoSalario As Integer, ByVal valorBase As Double) As Double
+        Get
+            Return GetAliquota(tipoSalario, valorBase, 0)
+        End Get
+    End Property
+
+    ''' <summary>
+    ''' The contribution on a base with no income from other employers and nothing discounted yet.
+    ''' </summary>
+    Public ReadOnly Property GetCalculaINSS(ByVal tipoSalario As Integer, ByVal valorBase As Double) As Double
+        Get
+            Return GetCalculaINSS(tipoSalario, valorBase, 0, 0)
+        End Get
+    End Property
+
 End Class

@@ -452,7 +452,7 @@ Partial Public Class GerFinanceiro
                                                         .Descricao_acd = descAcrescimo,
                                                         .Modo_acd = AcrescDesc_Proc.ModoAcrescDesc.Parcela,
                                                         .ModoOrigem_Acd = OrigemAcrescimo.Parcela,
-                                                        .Tipo_acd = TipoAcrescDesc_Proc.Acrescimo,
+                                                        .Tipo_acd = EnumTipoAcresDesc.acrescimo,
                                                         .Valor_acd = parcProcAux1.AcrescParc_Proc,
                                                         .TipoAcrescDesc_acd = AcrescDesc_Proc.TipoAcrescDesc.Outros,
                                                         .DescCompensacao_acd = False,
@@ -467,7 +467,7 @@ Partial Public Class GerFinanceiro
                     procParcSimuladas.listaAcrescDescMedicao.Add(New AcresDescMedicaoInfo() With {.Empresa_Acd = procParcMnt.Dados_proc.Empresa_proc,
                                                                                                  .Contrato_Acd = procParcMnt.Dados_proc.Contrato_Proc,
                                                                                                  .CodMed_Acd = procParcMnt.Dados_proc.CodMed_Proc,
-                                                                                                 .Modo_Acd = AcrescDesc_Compensado.ModoAcrescDesc.Parcela,
+                                                                                                 .Modo_Acd = AcrescDesc_Proc.ModoAcrescDesc.Parcela,
                                                                                                  .Tipo_Acd = AcrescDesc_Proc.TipoAcrescDesc.Outros,
                                                                                                  .Valor_Acd = If(i = 0, parcTotValor, acrescMedicaoSimulado),
                                                                                                  .NumProc_Acd = procParcMnt.Dados_proc.Num_Proc,
@@ -489,7 +489,7 @@ Partial Public Class GerFinanceiro
                                                                                                .Tipo_proc = tipoConfigInadimplencia,
                                                                                                .AcrescParc_Proc = parcProcAux1.AcrescParc_Proc,
                                                                                                .DescParc_Proc = parcProcAux1.DescParc_Proc,
-                                                                                               .Status_proc = DocsPagto_Proc.StatusPagto.Aberto})
+                                                                                               .Status_proc = GerProcessoPagamento.StatusParcela.ContasAPagar})
                 End If
 
 

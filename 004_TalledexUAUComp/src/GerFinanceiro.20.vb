@@ -22,6 +22,14 @@ Partial Public Class GerFinanceiro
         Adiantamento = 2
     End Enum
 
+    ''' <summary>
+    ''' Origin of a surcharge or discount row (ModoOrigem_Acd): 0 the instalment, 2 the process
+    ''' (the process discounts are read with origin 0 or 2).
+    ''' </summary>
+    Public Enum OrigemAcrescimo As Byte
+        Parcela = 0
+    End Enum
+
 #If False Then
     Private Sub CarregarListaTarifaAuditoria(lista As DTOTarifaAuditoriaCategoriaCapInfo)
         Dim vetTarifaAuditoria = DaoFacadeFactory.GetInstance().CriarTarifaAuditoriaCategoriaCapDAO().BuscarTodos()

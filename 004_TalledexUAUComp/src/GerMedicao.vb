@@ -6,6 +6,19 @@ Imports Talledex.UAU.Repositorio
 Public Class GerMedicao
     Implements IDisposable
 
+    Private _configExcedentePorItem As ConfigGerais
+
+    Public Sub New()
+    End Sub
+
+    ''' <summary>
+    ''' configExcedentePorItem is the general setting WPermitirExcedentePorItemMedicao (ConfGeral)
+    ''' when the caller has already read it; with Nothing it is read when needed.
+    ''' </summary>
+    Public Sub New(ByVal configExcedentePorItem As ConfigGerais)
+        _configExcedentePorItem = configExcedentePorItem
+    End Sub
+
     ''' <summary>
     ''' Loads the measurement of the given company, contract and number; RowCount is 0 when there is none.
     ''' </summary>
@@ -143,7 +156,7 @@ Public Class GerMedicao
         Dim valorTotalItensExcedido As Double = 0
 
         Using geConfigUAU As New GerConfiguracoesUAU
-            Dim configGerais As ConfigGerais = geConfigUAU.ConsultarConfigGeraisPorChave("ConfGeral", "WPermitirExcedentePorItemMedicao")
+            Dim configGerais As ConfigGerais = If(_configExcedentePorItem, geConfigUAU.ConsultarConfigGeraisPorChave("ConfGeral", "WPermitirExcedentePorItemMedicao"))
             If configGerais.RowCount = 0 OrElse configGerais.Valor_cfg = "Nao" Then
                 Return valorTotalItensExcedido
             End If
@@ -202,6 +215,77 @@ Public Class GerMedicao
         End If
     End Sub
 
+    ''' <summary>
+    ''' The municipal service code of the measurement (CodServicoNFSe_med); RowCount is 0 when there
+    ''' is no such measurement.
+    ''' </summary>
+    Public Function ConsultarCodigoServicoMunicipioMedicao(ByVal empresa As Short, ByVal contrato As Integer, ByVal medicao As Integer) As Medicoes
+        Dim objMedicoes As New Medicoes
+        With objMedicoes
+            .Where.Empresa_med.Value = empresa
+            .Where.Contrato_med.Value = contrato
+            .Where.Cod_med.Value = medicao
+            .Query.AddResultColumn(Medicoes.ColumnNames.CodServicoNFSe_med)
+            .Query.Load()
+        End With
+        Return objMedicoes
+    End Function
+
+    ''' <summary>
+    ''' Writes the municipal service code of the measurement (CodServicoNFSe_med).
+    ''' </summary>
+    Public Sub AtualizarCodigoServicoMedicao(ByVal empresa As Short, ByVal contrato As Integer, ByVal medicao As Integer, ByVal codigoServico As String)
+        Dim objMedicoes As New Medicoes
+        Dim params As New System.Collections.Specialized.ListDictionary
+        params.Add(Medicoes.Parameters.CodServicoNFSe_med, codigoServico)
+        params.Add(Medicoes.Parameters.Empresa_med, empresa)
+        params.Add(Medicoes.Parameters.Contrato_med, contrato)
+        params.Add(Medicoes.Parameters.Cod_med, medicao)
+        objMedicoes.ExecuteSql("UPDATE Medicoes SET CodServicoNFSe_med = @CodServicoNFSe_med " &
+                               "WHERE Empresa_med = @Empresa_med AND Contrato_med = @Contrato_med AND Cod_med = @Cod_med", params)
+    End Sub
+
+    ''' <summary>
+    ''' The discounts of the measurement (DescMedicao) with the rate and value of their contract item
+    ''' discount and the kind of discount. tipoServMat other than 9 takes only the items of that kind
+    ''' (TipoServMat_Itens); itensCont, when given, is the comma-separated list of the contract items
+    ''' taken.
+    ''' </summary>
+    Public Function ConsultarDescMedicaoPorEmpresaContratoEMedicao(ByVal empresa As Short, ByVal contrato As Integer, ByVal medicao As Integer,
+                                                                   Optional ByVal tipoServMat As Byte = 9, Optional ByVal itensCont As String = "") As DescMedicao
+        Dim objDescMedicao As New DescMedicao
+        Dim params As New System.Collections.Specialized.ListDictionary
+        Dim sql As New System.Text.StringBuilder
+        sql.Append("SELECT DescMedicao.Empresa_DescM, DescMedicao.Contrato_DescM, DescMedicao.CodMed_DescM, DescMedicao.CodDescI_DescM, DescMedicao.Item_DescM, ")
+        sql.Append("DescItensContrato.Taxa_descI AS Taxa_DescI, DescMedicao.TaxaDescI_DescM, DescItensContrato.Valor_DescI, DescMedicao.Valor_DescM, ")
+        sql.Append("ISNULL(DescontoContrato.GeraTributoSobreRetencao_DescCon, 0) AS GeraTributoSobreRetencao_DescCon, DescMedicao.Tipo_DescM AS TipoOrigem_DescM, DescontoContrato.Tipo_DescCon ")
+        sql.Append("FROM DescMedicao ")
+        sql.Append("INNER JOIN DescItensContrato ON DescItensContrato.Empresa_descI = DescMedicao.Empresa_DescM AND DescItensContrato.Contrato_descI = DescMedicao.Contrato_DescM ")
+        sql.Append("AND DescItensContrato.Cod_descI = DescMedicao.CodDescI_DescM AND DescItensContrato.Item_descI = DescMedicao.Item_DescM ")
+        sql.Append("INNER JOIN ItensContrato ON ItensContrato.Empresa_itens = DescMedicao.Empresa_DescM AND ItensContrato.Contrato_itens = DescMedicao.Contrato_DescM AND ItensContrato.Item_itens = DescMedicao.Item_DescM ")
+        sql.Append("LEFT JOIN DescontoContrato ON DescontoContrato.Cod_DescCon = DescMedicao.CodDescI_DescM ")
+        sql.Append("WHERE DescMedicao.Empresa_DescM = @Empresa_DescM AND DescMedicao.Contrato_DescM = @Contrato_DescM AND DescMedicao.CodMed_DescM = @CodMed_DescM")
+        params.Add(DescMedicao.Parameters.Empresa_DescM, empresa)
+        params.Add(DescMedicao.Parameters.Contrato_DescM, contrato)
+        params.Add(DescMedicao.Parameters.CodMed_DescM, medicao)
+        If tipoServMat <> 9 Then
+            sql.Append(" AND ItensContrato.TipoServMat_Itens = @TipoServMat_Itens")
+            params.Add(UAUADODBUtil.CriaADODBAParameter("@TipoServMat_Itens", SqlDbType.TinyInt), tipoServMat)
+        End If
+        If Not String.IsNullOrWhiteSpace(itensCont) Then
+            Dim nomes As New List(Of String)
+            For Each item As String In itensCont.Split(","c)
+                If item.Trim() = "" Then Continue For
+                Dim nome As String = "@Item_DescM" & nomes.Count
+                nomes.Add(nome)
+                params.Add(UAUADODBUtil.CriaADODBAParameter(nome, SqlDbType.Int), CInt(item.Trim()))
+            Next
+            If nomes.Count > 0 Then sql.Append(" AND DescMedicao.Item_DescM IN (" & String.Join(", ", nomes) & ")")
+        End If
+        objDescMedicao.LoadFromSql(sql.ToString(), params)
+        Return objDescMedicao
+    End Function
+
 #Region "IDisposable Support"
     Private disposedValue As Boolean
 
@@ -213,4 +297,139 @@ Public Class GerMedicao
         Dispose(True)
     End Sub
 #End Region
+    ''' <summary>
+    ''' The approvals the user gave to the measurement of the contract (AprovacaoMedicao); RowCount
+    ''' is 0 when none.
+    ''' </summary>
+    Public Function ConsultarAprovacaoMedicaoPorUsuario(ByVal contrato As Integer, ByVal medicao As Integer, ByVal empresa As Short, ByVal usuario As String) As AprovacaoMedicao
+        Dim objAprovacao As New AprovacaoMedicao
+        With objAprovacao.Where
+            .Empresa_apmed.Value = empresa
+            .CodCont_apmed.Value = contrato
+            .CodMed_apmed.Value = medicao
+            .UsrAprov_apmed.Value = usuario
+        End With
+        objAprovacao.Query.Load("AND")
+        Return objAprovacao
+    End Function
+
+    ''' <summary>
+    ''' The items of the measurement of the contract (ItensMedicao).
+    ''' </summary>
+    Public Function ConsultarItensMedicaoPorEmpresaContratoEMedicao(ByVal empresa As Short, ByVal contrato As Integer, ByVal medicao As Integer) As ItensMedicao
+        Dim objItens As New ItensMedicao
+        With objItens.Where
+            .Empresa_Item.Value = empresa
+            .Contrato_Item.Value = contrato
+            .CodMed_Item.Value = medicao
+        End With
+        objItens.Query.Load("AND")
+        Return objItens
+    End Function
+
+    ''' <summary>
+    ''' The measured items of the contract (ItensMedicao); medicao 0 for every measurement.
+    ''' </summary>
+    Public Function ConsultarItensMedicaoPorContrato(ByVal empresa As Short, ByVal contrato As Integer, ByVal medicao As Integer) As ItensMedicao
+        Dim objItens As New ItensMedicao
+        With objItens.Where
+            .Empresa_Item.Value = empresa
+            .Contrato_Item.Value = contrato
+            If medicao <> 0 Then .CodMed_Item.Value = medicao
+        End With
+        objItens.Query.Load("AND")
+        Return objItens
+    End Function
+
+    ''' <summary>
+    ''' Deletes the advance value taken off in the measurement (AdContSiMed); True when done.
+    ''' </summary>
+    Public Function ExcluirAdContSiMed(ByVal info As AdContSiMedInfo) As Boolean
+        Using objAdContSiMed As New AdContSiMed
+            objAdContSiMed.Delete(info)
+        End Using
+        Return True
+    End Function
+
+    ''' <summary>
+    ''' Saves the changes to the measurement (Medicoes).
+    ''' </summary>
+    Public Sub AtualizarMedicao(ByVal info As MedicoesInfo)
+        Using objMedicoes As New Medicoes
+            objMedicoes.Alter(info)
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' Records one approval of the measurement (AprovacaoMedicao).
+    ''' </summary>
+    Public Sub InsereAprovacaoMedicao(ByVal info As AprovacaoMedicaoInfo)
+        Using objAprovacao As New AprovacaoMedicao
+            objAprovacao.Insert(info)
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' The period of the measurement, written as the contract's is ("start a end"): from the
+    ''' earliest start to the latest end of the contract's tracking entries (AcompExecContrato)
+    ''' measured in it. An empty string when none is measured in it.
+    ''' </summary>
+    Public Function BuscarPeriodoMedicao(ByVal empresa As Short, ByVal contrato As Integer, ByVal medicao As Integer) As String
+        Dim objAcomp As New AcompExecContrato
+        Dim parametros As New System.Collections.Specialized.ListDictionary
+        parametros.Add(AcompExecContrato.Parameters.Empresa_aec, empresa)
+        parametros.Add(AcompExecContrato.Parameters.Contrato_aec, contrato)
+        parametros.Add(AcompExecContrato.Parameters.CodMed_aec, medicao)
+        objAcomp.LoadFromSql(String.Format("SELECT MIN(DtInicio_aec) AS DtInicio_aec, MAX(DtFim_aec) AS DtFim_aec FROM AcompExecContrato " &
+                                           "WHERE Empresa_aec = {0} AND Contrato_aec = {1} AND CodMed_aec = {2}",
+                                           AcompExecContrato.Parameters.Empresa_aec.Name, AcompExecContrato.Parameters.Contrato_aec.Name,
+                                           AcompExecContrato.Parameters.CodMed_aec.Name), parametros)
+        If objAcomp.RowCount = 0 OrElse IsDBNull(objAcomp.GetColumn("DtInicio_aec")) OrElse IsDBNull(objAcomp.GetColumn("DtFim_aec")) Then Return ""
+        Return CStr(objAcomp.GetColumn("DtInicio_aec")) & " a " & CStr(objAcomp.GetColumn("DtFim_aec"))
+    End Function
+
+    ''' <summary>
+    ''' Changes the value of the advance linked to the measurement (VincAdiantMedicao): set to,
+    ''' added to or taken from it by tipoAtualizacao.
+    ''' </summary>
+    Public Function AtualizarVincAdiantMedicao(ByVal empresa As Short, ByVal contrato As Integer, ByVal medicao As Integer, ByVal numeroAdiantamento As Integer,
+                                               ByVal valor As Double, ByVal tipoAtualizacao As GerSiAprovada.TipoAtualizacao) As ResultadoExecucao
+        Dim resultado As New ResultadoExecucao
+        Dim parametros As New System.Collections.Specialized.ListDictionary
+        Dim novoValor As String = "@Valor"
+        Select Case tipoAtualizacao
+            Case GerSiAprovada.TipoAtualizacao.somarValor
+                novoValor = "Valor_AdMed + @Valor"
+            Case GerSiAprovada.TipoAtualizacao.subtrairValor
+                novoValor = "Valor_AdMed - @Valor"
+        End Select
+        parametros.Add(UAUADODBUtil.CriaADODBAParameter("@Valor", SqlDbType.Float), valor)
+        parametros.Add(UAUADODBUtil.CriaADODBAParameter("@Empresa", SqlDbType.SmallInt), empresa)
+        parametros.Add(UAUADODBUtil.CriaADODBAParameter("@Contrato", SqlDbType.Int), contrato)
+        parametros.Add(UAUADODBUtil.CriaADODBAParameter("@Medicao", SqlDbType.Int), medicao)
+        parametros.Add(UAUADODBUtil.CriaADODBAParameter("@NumAdiant", SqlDbType.Int), numeroAdiantamento)
+        Using objVinc As New VincAdiantMedicao
+            objVinc.ExecuteSql("UPDATE VincAdiantMedicao SET Valor_AdMed = " & novoValor &
+                               " WHERE Empresa_AdMed = @Empresa AND Contrato_AdMed = @Contrato AND CodMed_AdMed = @Medicao AND NumAdiant_AdMed = @NumAdiant", parametros)
+        End Using
+        resultado.Sucesso = True
+        Return resultado
+    End Function
+
+    ''' <summary>
+    ''' Deletes the advance links of the measurement (VincAdiantMedicao) whose value is zero.
+    ''' </summary>
+    Public Function ExcluirVincAdiantMedicaoZerado(ByVal empresa As Short, ByVal contrato As Integer, ByVal medicao As Integer) As ResultadoExecucao
+        Dim resultado As New ResultadoExecucao
+        Dim parametros As New System.Collections.Specialized.ListDictionary
+        parametros.Add(UAUADODBUtil.CriaADODBAParameter("@Empresa", SqlDbType.SmallInt), empresa)
+        parametros.Add(UAUADODBUtil.CriaADODBAParameter("@Contrato", SqlDbType.Int), contrato)
+        parametros.Add(UAUADODBUtil.CriaADODBAParameter("@Medicao", SqlDbType.Int), medicao)
+        Using objVinc As New VincAdiantMedicao
+            objVinc.ExecuteSql("DELETE FROM VincAdiantMedicao WHERE Empresa_AdMed = @Empresa AND Contrato_AdMed = @Contrato AND CodMed_AdMed = @Medicao AND Valor_AdMed = 0", parametros)
+        End Using
+        resultado.Sucesso = True
+        Return resultado
+    End Function
+
 End Class

@@ -1225,4 +1225,768 @@ Public Class GerPlanejamento
 
 #End Region
 
+#Region " Consultas por listas de chaves "
+
+    Private _listaInsumos As New List(Of Repositorio.InsumosInfo)
+    Private _listaInsumoMes As New List(Of Repositorio.InsumoMesInfo)
+    Private _listaInsumosGeral As New List(Of Repositorio.InsumosGeralInfo)
+
+    ''' <summary>
+    ''' Inputs of the work loaded by CarregarInsumosPorListaInsumos.
+    ''' </summary>
+    Public Property ListaInsumos() As List(Of Repositorio.InsumosInfo)
+        Get
+            Return _listaInsumos
+        End Get
+        Set(ByVal value As List(Of Repositorio.InsumosInfo))
+            _listaInsumos = value
+        End Set
+    End Property
+
+    ''' <summary>
+    ''' Monthly rows of the inputs (InsumoMes) loaded by CarregarInsumoMesPorListaInsumos; callers
+    ''' add the rows they create.
+    ''' </summary>
+    Public Property ListaInsumoMes() As List(Of Repositorio.InsumoMesInfo)
+        Get
+            Return _listaInsumoMes
+        End Get
+        Set(ByVal value As List(Of Repositorio.InsumoMesInfo))
+            _listaInsumoMes = value
+        End Set
+    End Property
+
+    ''' <summary>
+    ''' General inputs (InsumosGeral) loaded by CarregarInsumosGeralPorListaInsumos.
+    ''' </summary>
+    Public Property ListaInsumosGeral() As List(Of Repositorio.InsumosGeralInfo)
+        Get
+            Return _listaInsumosGeral
+        End Get
+        Set(ByVal value As List(Of Repositorio.InsumosGeralInfo))
+            _listaInsumosGeral = value
+        End Set
+    End Property
+
+    ''' <summary>
+    ''' Adds one parameter per value to parametros and returns "coluna IN (@p0, @p1, ...)".
+    ''' </summary>
+    Private Function MontarInParametros(ByVal coluna As String, ByVal prefixo As String, ByVal valores As IEnumerable(Of String),
+                                        ByVal parametros As System.Collections.Specialized.ListDictionary) As String
+        Dim nomes As New List(Of String)
+        For Each valor As String In valores.Distinct()
+            Dim prm As UAUADODB.Parameter = UAUADODBUtil.CriaADODBAParameter("@" & prefixo & nomes.Count, SqlDbType.VarChar, 50)
+            parametros.Add(prm, valor)
+            nomes.Add(prm.Name)
+        Next
+        If nomes.Count = 0 Then Return "1 = 0"
+        Return coluna & " IN (" & String.Join(", ", nomes) & ")"
+    End Function
+
+    ''' <summary>
+    ''' The inputs of the work whose codes are in the list, in the form the callers build:
+    ''' quoted codes, quotes doubled, separated by commas ('A1','B''2').
+    ''' </summary>
+    Public Function ConsultarInsumosPorEmpresaObraInsumos(ByVal empresa As Integer, ByVal obra As String, ByVal insumos As String) As Repositorio.Insumos
+        Dim oInsumos As New Repositorio.Insumos
+        Dim parametros As New System.Collections.Specialized.ListDictionary
+        Dim codigos As New List(Of String)
+        Try
+            For Each m As System.Text.RegularExpressions.Match In System.Text.RegularExpressions.Regex.Matches(insumos, "'((?:[^']|'')*)'")
+                codigos.Add(m.Groups(1).Value.Replace("''", "'"))
+            Next
+            parametros.Add(UAUADODBUtil.CriaADODBAParameter("@Empresa_ins", SqlDbType.SmallInt), empresa)
+            parametros.Add(UAUADODBUtil.CriaADODBAParameter("@Obra_ins", SqlDbType.VarChar, 10), obra)
+            oInsumos.LoadFromSql("SELECT * FROM Insumos WHERE Empresa_ins = @Empresa_ins AND Obra_ins = @Obra_ins AND " &
+                                 MontarInParametros("Cod_ins", "Ins", codigos, parametros), parametros)
+            Return oInsumos
+        Catch ex As Exception
+            Throw
+        End Try
+    End Function
+
+    ''' <summary>
+    ''' The inputs of the given keys "empresa|obra|insumo", separated by commas.
+    ''' </summary>
+    Public Function ConsultarInsumosPorChaves(ByVal chaves As String) As Repositorio.Insumos
+        Dim oInsumos As New Repositorio.Insumos
+        Dim parametros As New System.Collections.Specialized.ListDictionary
+        Dim condicoes As New List(Of String)
+        Try
+            For Each chave As String In chaves.Split(","c).Distinct()
+                Dim partes() As String = chave.Split("|"c)
+                If partes.Length < 3 Then Continue For
+                Dim i As Integer = condicoes.Count
+                parametros.Add(UAUADODBUtil.CriaADODBAParameter("@Emp" & i, SqlDbType.SmallInt), CShort(partes(0)))
+                parametros.Add(UAUADODBUtil.CriaADODBAParameter("@Obra" & i, SqlDbType.VarChar, 10), partes(1))
+                parametros.Add(UAUADODBUtil.CriaADODBAParameter("@Ins" & i, SqlDbType.VarChar, 50), partes(2))
+                condicoes.Add(String.Format("(Empresa_ins = @Emp{0} AND Obra_ins = @Obra{0} AND Cod_ins = @Ins{0})", i))
+            Next
+            If condicoes.Count = 0 Then condicoes.Add("1 = 0")
+            oInsumos.LoadFromSql("SELECT * FROM Insumos WHERE " & String.Join(" OR ", condicoes), parametros)
+            Return oInsumos
+        Catch ex As Exception
+            Throw
+        End Try
+    End Function
+
+    ''' <summary>
+    ''' The planned services (PlanTotal) of the given keys "empresa|obra|produto|contrato|item|servico"
+    ''' (further fields ignored), separated by semicolons.
+    ''' </summary>
+    Public Function ConsultarPlanTotalPorChaves(ByVal chaves As String) As Repositorio.PlanTotal
+        Dim oPlanTotal As New Repositorio.PlanTotal
+        Dim parametros As New System.Collections.Specialized.ListDictionary
+        Dim condicoes As New List(Of String)
+        Try
+            For Each chave As String In chaves.Split(";"c).Distinct()
+                Dim partes() As String = chave.Split("|"c)
+                If partes.Length < 6 Then Continue For
+                Dim i As Integer = condicoes.Count
+                parametros.Add(UAUADODBUtil.CriaADODBAParameter("@Emp" & i, SqlDbType.SmallInt), CShort(partes(0)))
+                parametros.Add(UAUADODBUtil.CriaADODBAParameter("@Obra" & i, SqlDbType.VarChar, 10), partes(1))
+                parametros.Add(UAUADODBUtil.CriaADODBAParameter("@Prod" & i, SqlDbType.Int), CInt(partes(2)))
+                parametros.Add(UAUADODBUtil.CriaADODBAParameter("@Cont" & i, SqlDbType.Int), CInt(partes(3)))
+                parametros.Add(UAUADODBUtil.CriaADODBAParameter("@Item" & i, SqlDbType.VarChar, 50), partes(4))
+                parametros.Add(UAUADODBUtil.CriaADODBAParameter("@Serv" & i, SqlDbType.VarChar, 50), partes(5))
+                condicoes.Add(String.Format("(Empresa_plt = @Emp{0} AND Obra_plt = @Obra{0} AND Prod_plt = @Prod{0} AND Contrato_plt = @Cont{0} " &
+                                            "AND Item_plt = @Item{0} AND Serv_plt = @Serv{0})", i))
+            Next
+            If condicoes.Count = 0 Then condicoes.Add("1 = 0")
+            oPlanTotal.LoadFromSql("SELECT * FROM PlanTotal WHERE " & String.Join(" OR ", condicoes), parametros)
+            Return oPlanTotal
+        Catch ex As Exception
+            Throw
+        End Try
+    End Function
+
+    ''' <summary>
+    ''' Loads ListaInsumos with the inputs of the work whose codes are in the list.
+    ''' </summary>
+    Public Sub CarregarInsumosPorListaInsumos(ByVal empresa As Integer, ByVal obra As String, ByVal insumos As List(Of String))
+        Dim oInsumos As New Repositorio.Insumos
+        Dim parametros As New System.Collections.Specialized.ListDictionary
+        Try
+            parametros.Add(UAUADODBUtil.CriaADODBAParameter("@Empresa_ins", SqlDbType.SmallInt), empresa)
+            parametros.Add(UAUADODBUtil.CriaADODBAParameter("@Obra_ins", SqlDbType.VarChar, 10), obra)
+            oInsumos.LoadFromSql("SELECT * FROM Insumos WHERE Empresa_ins = @Empresa_ins AND Obra_ins = @Obra_ins AND " &
+                                 MontarInParametros("Cod_ins", "Ins", insumos, parametros), parametros)
+            _listaInsumos = oInsumos.GetToList(Of Repositorio.InsumosInfo)()
+        Catch ex As Exception
+            Throw
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Loads ListaInsumoMes with the monthly rows (every month) of the inputs of the work whose
+    ''' codes are in the list.
+    ''' </summary>
+    Public Sub CarregarInsumoMesPorListaInsumos(ByVal empresa As Integer, ByVal obra As String, ByVal insumos As List(Of String))
+        Dim oInsumoMes As New Repositorio.InsumoMes
+        Dim parametros As New System.Collections.Specialized.ListDictionary
+        Try
+            parametros.Add(UAUADODBUtil.CriaADODBAParameter("@Empresa_insm", SqlDbType.SmallInt), empresa)
+            parametros.Add(UAUADODBUtil.CriaADODBAParameter("@Obra_insm", SqlDbType.VarChar, 10), obra)
+            oInsumoMes.LoadFromSql("SELECT * FROM InsumoMes WHERE Empresa_insm = @Empresa_insm AND Obra_insm = @Obra_insm AND " &
+                                   MontarInParametros("CodIns_insm", "Ins", insumos, parametros), parametros)
+            _listaInsumoMes = oInsumoMes.GetToList(Of Repositorio.InsumoMesInfo)()
+        Catch ex As Exception
+            Throw
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Loads ListaInsumosGeral with the general inputs whose codes are in the list.
+    ''' </summary>
+    Public Sub CarregarInsumosGeralPorListaInsumos(ByVal insumos As List(Of String))
+        Dim oInsumosGeral As New Repositorio.InsumosGeral
+        Dim parametros As New System.Collections.Specialized.ListDictionary
+        Try
+            oInsumosGeral.LoadFromSql("SELECT * FROM InsumosGeral WHERE " & MontarInParametros("Cod_ins", "Ins", insumos, parametros), parametros)
+            _listaInsumosGeral = oInsumosGeral.GetToList(Of Repositorio.InsumosGeralInfo)()
+        Catch ex As Exception
+            Throw
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' The planned inputs (CompIns joined to Insumos) of the work in the month: the columns in
+    ''' campos, narrowed by the caller's condition in filtro (it starts with AND).
+    ''' </summary>
+    Public Function ConsultarCompInsMes(ByVal empresa As Integer, ByVal obra As String, ByVal mes As Date, ByVal campos As String, ByVal filtro As String) As Repositorio.CompIns
+        Dim oCompIns As New Repositorio.CompIns
+        Dim parametros As New System.Collections.Specialized.ListDictionary
+        Try
+            parametros.Add(UAUADODBUtil.CriaADODBAParameter("@Empresa_cins", SqlDbType.SmallInt), empresa)
+            parametros.Add(UAUADODBUtil.CriaADODBAParameter("@Obra_cins", SqlDbType.VarChar, 10), obra)
+            parametros.Add(UAUADODBUtil.CriaADODBAParameter("@Mes_cins", SqlDbType.DateTime), mes)
+            oCompIns.LoadFromSql("SELECT " & campos & " FROM CompIns INNER JOIN Insumos ON Empresa_ins = Empresa_cins AND Obra_ins = Obra_cins AND Cod_ins = Ins_cins " &
+                                 "WHERE Empresa_cins = @Empresa_cins AND Obra_cins = @Obra_cins AND Mes_cins = @Mes_cins " & filtro, parametros)
+            Return oCompIns
+        Catch ex As Exception
+            Throw
+        End Try
+    End Function
+
+#End Region
+
+#Region " Vendas planejadas "
+
+    ''' <summary>
+    ''' The planned sale quantity of the product in the month (PlanVen), loaded by its key.
+    ''' </summary>
+    Public Function ConsultarPlanVenPorChave(ByVal empresa As Short, ByVal obra As String, ByVal mes As String, ByVal produto As Integer, ByVal contrato As Integer) As Repositorio.PlanVen
+        Dim oPlanVen As New Repositorio.PlanVen
+        oPlanVen.LoadByPrimaryKey(contrato, empresa, CDate(mes), obra, produto)
+        Return oPlanVen
+    End Function
+
+    ''' <summary>
+    ''' Every month of planned sales (PlanVen) of the product and contract of the work.
+    ''' </summary>
+    Public Function ConsultarPlanVenPorProdutoEContrato(ByVal empresa As Short, ByVal obra As String, ByVal produto As Integer, ByVal contrato As Integer) As Repositorio.PlanVen
+        Dim oPlanVen As New Repositorio.PlanVen
+        With oPlanVen.Where
+            .Empresa_plv.Value = empresa
+            .Obra_plv.Value = obra
+            .Prod_plv.Value = produto
+            .Contrato_plv.Value = contrato
+        End With
+        oPlanVen.Query.Load("AND")
+        Return oPlanVen
+    End Function
+
+    ''' <summary>
+    ''' Every planned sale (PlanVenProd) of the product and contract of the work.
+    ''' </summary>
+    Public Function ConsultarPlanVenProdPorProdutoEContrato(ByVal empresa As Short, ByVal obra As String, ByVal produto As Integer, ByVal contrato As Integer) As Repositorio.PlanVenProd
+        Dim oPlanVenProd As New Repositorio.PlanVenProd
+        With oPlanVenProd.Where
+            .Empresa_pv.Value = empresa
+            .Obra_pv.Value = obra
+            .Prod_pv.Value = produto
+            .Contrato_pv.Value = contrato
+        End With
+        oPlanVenProd.Query.Load("AND")
+        Return oPlanVenProd
+    End Function
+
+    ''' <summary>
+    ''' A PlanVenProd whose Where holds the sale of the month, plan and date for the input of the
+    ''' SI (EmpresaSi_pv, ObraSi_pv, InsumoSI_pv). It is not loaded: the caller adds its own
+    ''' criteria and calls Query.Load("AND").
+    ''' </summary>
+    Public Function ConsultarPlanVenProd(ByVal empresa As Short, ByVal obra As String, ByVal mes As String, ByVal produto As Integer, ByVal contrato As Integer,
+                                         ByVal plano As String, ByVal dataVenda As Date, ByVal empresaSi As Short, ByVal obraSi As String,
+                                         ByVal insumoSi As String) As Repositorio.PlanVenProd
+        Dim oPlanVenProd As New Repositorio.PlanVenProd
+        With oPlanVenProd.Where
+            .Empresa_pv.Value = empresa
+            .Obra_pv.Value = obra
+            .Mes_pv.Value = CDate(mes)
+            .Prod_pv.Value = produto
+            .Contrato_pv.Value = contrato
+            .Plano_pv.Value = plano
+            .DtVen_pv.Value = dataVenda
+            .EmpresaSi_pv.Value = empresaSi
+            .ObraSi_pv.Value = obraSi
+            .InsumoSI_pv.Value = insumoSi
+        End With
+        Return oPlanVenProd
+    End Function
+
+    ''' <summary>
+    ''' The planned sale (PlanVenProd) loaded by its key.
+    ''' </summary>
+    Public Function ConsultarPlanVenProdPorChave(ByVal empresa As Short, ByVal obra As String, ByVal mes As String, ByVal produto As Integer, ByVal contrato As Integer,
+                                                 ByVal plano As String, ByVal numVenda As Integer, ByVal dataVenda As String) As Repositorio.PlanVenProd
+        Dim oPlanVenProd As New Repositorio.PlanVenProd
+        oPlanVenProd.LoadByPrimaryKey(contrato, CDate(dataVenda), empresa, CDate(mes), numVenda, obra, plano, produto)
+        Return oPlanVenProd
+    End Function
+
+    Public Function PreencheInfoPlanVen(ByVal empresa As Short, ByVal obra As String, ByVal produto As Integer, ByVal contrato As Integer, ByVal mes As Date,
+                                        ByVal dataInicio As Date, ByVal dataFim As Date, ByVal quantidade As Double) As Repositorio.PlanVenInfo
+        Dim info As New Repositorio.PlanVenInfo
+        info.Empresa_plv = empresa
+        info.Obra_plv = obra
+        info.Prod_plv = produto
+        info.Contrato_plv = contrato
+        info.Mes_plv = mes
+        info.Dini_plv = dataInicio
+        info.Dfim_plv = dataFim
+        info.Qdade_plv = quantidade
+        Return info
+    End Function
+
+    Public Function PreencheInfoPlanVenProd(ByVal empresa As Short, ByVal obra As String, ByVal produto As Integer, ByVal contrato As Integer, ByVal mes As Date,
+                                            ByVal plano As String, ByVal numVen As Integer, ByVal dataVenda As Date, ByVal quantidade As Double, ByVal preco As Double,
+                                            ByVal qtdeVendida As Double, ByVal obraSi As String, ByVal insumoSi As String, ByVal anexos As Byte, ByVal usuario As String,
+                                            ByVal dataCadastro As Date, ByVal empresaSi As Short, ByVal numeroVenda As Integer, ByVal status As Byte) As Repositorio.PlanVenProdInfo
+        Dim info As New Repositorio.PlanVenProdInfo
+        info.Empresa_pv = empresa
+        info.Obra_pv = obra
+        info.Mes_pv = mes
+        info.Prod_pv = produto
+        info.Contrato_pv = contrato
+        info.Plano_pv = plano
+        info.NVen_pv = numVen
+        info.DtVen_pv = dataVenda
+        info.Qdade_pv = quantidade
+        info.Preco_pv = preco
+        info.QtdeVen_pv = qtdeVendida
+        info.ObraSi_pv = obraSi
+        info.InsumoSI_pv = insumoSi
+        info.Anexos_pv = anexos
+        info.UsrCad_pv = usuario
+        info.DataCad_pv = dataCadastro
+        info.EmpresaSi_pv = empresaSi
+        info.NumVenda_pv = numeroVenda
+        info.Status_pv = status
+        Return info
+    End Function
+
+    Public Function PreencheInfoPlanRecProd(ByVal empresa As Short, ByVal obra As String, ByVal mes As Date, ByVal produto As Integer, ByVal contrato As Integer,
+                                            ByVal venda As Integer, ByVal plano As String, ByVal dataVenda As Date, ByVal tipoParcela As String, ByVal parcela As Short,
+                                            ByVal data As Date, ByVal valor As Double, ByVal valorReajustado As Double) As Repositorio.PlanRecProdInfo
+        Dim info As New Repositorio.PlanRecProdInfo
+        info.Empresa_pr = empresa
+        info.Obra_pr = obra
+        info.Mes_pr = mes
+        info.Prod_pr = produto
+        info.Contrato_pr = contrato
+        info.Venda_pr = venda
+        info.Plano_pr = plano
+        info.DtVen_Pr = dataVenda
+        info.TipoParc_Pr = tipoParcela
+        info.Parcela_pr = parcela
+        info.Data_Pr = data
+        info.Valor_Pr = valor
+        info.ValorReaj_Pr = valorReajustado
+        Return info
+    End Function
+
+    Public Function PreencherInfoVendaPlanejParametro(ByVal num As Integer, ByVal empresa As Short, ByVal obra As String, ByVal mes As Date, ByVal produto As Integer,
+                                                      ByVal contrato As Integer, ByVal numVen As Integer, ByVal plano As String, ByVal dataVenda As Date,
+                                                      ByVal numParcela As Short, ByVal tipoParcela As String, ByVal dataInicio As Date, ByVal dataJuros As Date,
+                                                      ByVal dataReajuste As Date, ByVal fixarData As Byte, ByVal porcTipoParcela As Double, ByVal codFrequencia As String,
+                                                      ByVal possuiReajuste As Byte, ByVal porcJuros As Double, ByVal amortizacao As Byte, ByVal codIndexador As String,
+                                                      ByVal dtJurosComJuros As Byte, ByVal dataSegJuros As Date, ByVal porcSegJuros As Double) As Repositorio.VendaPlanejParametroInfo
+        Dim info As New Repositorio.VendaPlanejParametroInfo
+        info.Num_vpp = num
+        info.Empresa_vpp = empresa
+        info.Obra_vpp = obra
+        info.Mes_vpp = mes
+        info.Prod_vpp = produto
+        info.Contrato_vpp = contrato
+        info.Nven_vpp = numVen
+        info.Plano_vpp = plano
+        info.DataVen_vpp = dataVenda
+        info.NumParcela_vpp = numParcela
+        info.TipoPar_vpp = tipoParcela
+        info.DataInicio_vpp = dataInicio
+        info.DataJuros_vpp = dataJuros
+        info.DataReaj_vpp = dataReajuste
+        info.FixarData_vpp = fixarData
+        info.PorcTipoParc_vpp = porcTipoParcela
+        info.CodFreq_vpp = codFrequencia
+        info.PossuiReaj_vpp = possuiReajuste
+        info.PorcJuros_vpp = porcJuros
+        info.AmortTipo_vpp = amortizacao
+        info.CodIdx_vpp = codIndexador
+        info.DtJurosComJuros_vpp = dtJurosComJuros
+        info.DataSegJuros_vpp = dataSegJuros
+        info.PorcSegJuros_vpp = porcSegJuros
+        Return info
+    End Function
+
+    Public Function PreencheInfoPlanProd(ByVal empresa As Short, ByVal obra As String, ByVal produto As Integer, ByVal contrato As Integer, ByVal item As String,
+                                         ByVal dataInicio As Date, ByVal dataFim As Date, ByVal descricao As String, ByVal unidade As String, ByVal quantidade As Double,
+                                         ByVal qtdeVendida As Double, ByVal controle As Byte, ByVal tipo As String, ByVal codPessoa As Integer, ByVal anexos As Byte,
+                                         ByVal porcentComissao As Double, ByVal categoria As String, ByVal produtoRateioPadrao As Boolean) As Repositorio.PlanProdInfo
+        Dim info As New Repositorio.PlanProdInfo
+        info.Empresa_ppl = empresa
+        info.Obra_ppl = obra
+        info.Prod_ppl = produto
+        info.Contrato_ppl = contrato
+        info.Item_ppl = item
+        info.Dini_ppl = dataInicio
+        info.Dfim_ppl = dataFim
+        info.Descricao_ppl = descricao
+        info.Unid_ppl = unidade
+        info.Qtde_ppl = quantidade
+        info.QtdeVen_ppl = qtdeVendida
+        info.Controle_ppl = controle
+        info.Tipo_ppl = tipo
+        info.CodPes_ppl = codPessoa
+        info.Anexos_ppl = anexos
+        info.PorcentComissao_ppl = porcentComissao
+        info.CatProd_ppl = categoria
+        info.ProdutoRateioPadrao_ppl = produtoRateioPadrao
+        Return info
+    End Function
+
+    ''' <summary>
+    ''' Runs the INSERT (novo) or UPDATE of the month's planned sale quantity (PlanVen).
+    ''' </summary>
+    Private Sub GravarPlanVen(ByVal info As Repositorio.PlanVenInfo, ByVal novo As Boolean)
+        Dim parametros As New System.Collections.Specialized.ListDictionary
+        parametros.Add(Repositorio.PlanVen.Parameters.Empresa_plv, info.Empresa_plv)
+        parametros.Add(Repositorio.PlanVen.Parameters.Obra_plv, info.Obra_plv)
+        parametros.Add(Repositorio.PlanVen.Parameters.Mes_plv, info.Mes_plv)
+        parametros.Add(Repositorio.PlanVen.Parameters.Prod_plv, info.Prod_plv)
+        parametros.Add(Repositorio.PlanVen.Parameters.Contrato_plv, info.Contrato_plv)
+        parametros.Add(Repositorio.PlanVen.Parameters.Qdade_plv, info.Qdade_plv)
+        parametros.Add(Repositorio.PlanVen.Parameters.Dini_plv, info.Dini_plv)
+        parametros.Add(Repositorio.PlanVen.Parameters.Dfim_plv, info.Dfim_plv)
+        Using oPlanVen As New Repositorio.PlanVen
+            If novo Then
+                oPlanVen.ExecuteSql("INSERT INTO PlanVen (Empresa_plv, Obra_plv, Mes_plv, Prod_plv, Contrato_plv, Qdade_plv, Dini_plv, Dfim_plv) " &
+                                    "VALUES (@Empresa_plv, @Obra_plv, @Mes_plv, @Prod_plv, @Contrato_plv, @Qdade_plv, @Dini_plv, @Dfim_plv)", parametros)
+            Else
+                oPlanVen.ExecuteSql("UPDATE PlanVen SET Qdade_plv = @Qdade_plv, Dini_plv = @Dini_plv, Dfim_plv = @Dfim_plv " &
+                                    "WHERE Empresa_plv = @Empresa_plv AND Obra_plv = @Obra_plv AND Mes_plv = @Mes_plv AND Prod_plv = @Prod_plv " &
+                                    "AND Contrato_plv = @Contrato_plv", parametros)
+            End If
+        End Using
+    End Sub
+
+    Public Sub InserirPlanVen(ByVal info As Repositorio.PlanVenInfo)
+        GravarPlanVen(info, True)
+    End Sub
+
+    Public Sub AlterarPlanVen(ByVal info As Repositorio.PlanVenInfo)
+        GravarPlanVen(info, False)
+    End Sub
+
+    Public Sub InserirPlanVenProd(ByVal info As Repositorio.PlanVenProdInfo)
+        Using oPlanVenProd As New Repositorio.PlanVenProd
+            oPlanVenProd.Insert(info)
+        End Using
+    End Sub
+
+    Public Sub AlterarPlanVenProd(ByVal info As Repositorio.PlanVenProdInfo)
+        Using oPlanVenProd As New Repositorio.PlanVenProd
+            oPlanVenProd.Alter(info)
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' Deletes the planned sale of the product (PlanVenProd) given.
+    ''' </summary>
+    Public Sub ExcluirPlanProd(ByVal info As Repositorio.PlanVenProdInfo)
+        Using oPlanVenProd As New Repositorio.PlanVenProd
+            oPlanVenProd.Delete(info)
+        End Using
+    End Sub
+
+    Public Sub AlterarPlanProd(ByVal info As Repositorio.PlanProdInfo)
+        Using oPlanProd As New Repositorio.PlanProd
+            oPlanProd.Alter(info)
+        End Using
+    End Sub
+
+    Public Sub InserirPlanRecProd(ByVal info As Repositorio.PlanRecProdInfo)
+        Using oPlanRecProd As New Repositorio.PlanRecProd
+            oPlanRecProd.Insert(info)
+        End Using
+    End Sub
+
+    Public Sub ExcluirPlanRecProd(ByVal info As Repositorio.PlanRecProdInfo)
+        Using oPlanRecProd As New Repositorio.PlanRecProd
+            oPlanRecProd.Delete(info)
+        End Using
+    End Sub
+
+    Public Sub InserirVendaPlanejParametro(ByVal info As Repositorio.VendaPlanejParametroInfo)
+        Using oParametro As New Repositorio.VendaPlanejParametro
+            oParametro.Insert(info)
+        End Using
+    End Sub
+
+#End Region
+
+    ''' <summary>
+    ''' The planned inputs (PlanInsumo) of the given keys "empresa|obra|produto|contrato|item|servico|insumo",
+    ''' separated by semicolons.
+    ''' </summary>
+    Public Function BuscarPlanInsumoPorChavePLConcatenada(ByVal chaves As String) As Repositorio.PlanInsumo
+        Dim oPlanInsumo As New Repositorio.PlanInsumo
+        Dim parametros As New System.Collections.Specialized.ListDictionary
+        Dim condicoes As New List(Of String)
+        Try
+            For Each chave As String In chaves.Split(";"c).Distinct()
+                Dim partes() As String = chave.Trim().Split("|"c)
+                If partes.Length < 7 Then Continue For
+                Dim i As Integer = condicoes.Count
+                parametros.Add(UAUADODBUtil.CriaADODBAParameter("@Emp" & i, SqlDbType.SmallInt), CShort(partes(0)))
+                parametros.Add(UAUADODBUtil.CriaADODBAParameter("@Obra" & i, SqlDbType.VarChar, 10), partes(1))
+                parametros.Add(UAUADODBUtil.CriaADODBAParameter("@Prod" & i, SqlDbType.Int), CInt(partes(2)))
+                parametros.Add(UAUADODBUtil.CriaADODBAParameter("@Cont" & i, SqlDbType.Int), CInt(partes(3)))
+                parametros.Add(UAUADODBUtil.CriaADODBAParameter("@Item" & i, SqlDbType.VarChar, 50), partes(4))
+                parametros.Add(UAUADODBUtil.CriaADODBAParameter("@Serv" & i, SqlDbType.VarChar, 50), partes(5))
+                parametros.Add(UAUADODBUtil.CriaADODBAParameter("@Ins" & i, SqlDbType.VarChar, 50), partes(6))
+                condicoes.Add(String.Format("(Empresa_pi = @Emp{0} AND Obra_pi = @Obra{0} AND Prod_pi = @Prod{0} AND Contrato_pi = @Cont{0} " &
+                                            "AND Item_pi = @Item{0} AND Serv_pi = @Serv{0} AND CodIns_pi = @Ins{0})", i))
+            Next
+            If condicoes.Count = 0 Then condicoes.Add("1 = 0")
+            oPlanInsumo.LoadFromSql("SELECT * FROM PlanInsumo WHERE " & String.Join(" OR ", condicoes), parametros)
+            Return oPlanInsumo
+        Catch ex As Exception
+            Throw
+        End Try
+    End Function
+
+    ''' <summary>
+    ''' Deletes from tabela the rows of the input of the work; with colunaMes and a month in mes,
+    ''' only that month's.
+    ''' </summary>
+    Private Sub ExcluirRegistrosDoInsumo(ByVal tabela As String, ByVal colunaEmpresa As String, ByVal colunaObra As String, ByVal colunaInsumo As String,
+                                         ByVal empresa As Integer, ByVal obra As String, ByVal insumo As String,
+                                         Optional ByVal colunaMes As String = "", Optional ByVal mes As String = "")
+        Dim parametros As New System.Collections.Specialized.ListDictionary
+        Dim sql As String = "DELETE FROM " & tabela & " WHERE " & colunaEmpresa & " = @Empresa AND " & colunaObra & " = @Obra AND " & colunaInsumo & " = @Insumo"
+        parametros.Add(UAUADODBUtil.CriaADODBAParameter("@Empresa", SqlDbType.SmallInt), empresa)
+        parametros.Add(UAUADODBUtil.CriaADODBAParameter("@Obra", SqlDbType.VarChar, 10), obra)
+        parametros.Add(UAUADODBUtil.CriaADODBAParameter("@Insumo", SqlDbType.VarChar, 50), insumo)
+        If colunaMes <> "" AndAlso Not String.IsNullOrEmpty(mes) Then
+            sql &= " AND " & colunaMes & " = @Mes"
+            parametros.Add(UAUADODBUtil.CriaADODBAParameter("@Mes", SqlDbType.DateTime), CDate(mes))
+        End If
+        Using oEntidade As New SqlClientEntity
+            oEntidade.ExecuteSql(sql, parametros)
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' Deletes the monthly discounts of the input (InsumoMesDesc); mes "" for every month.
+    ''' </summary>
+    Public Sub ExlcuirInsumoMesDesc(ByVal empresa As Integer, ByVal obra As String, ByVal insumo As String, ByVal mes As String)
+        ExcluirRegistrosDoInsumo("InsumoMesDesc", "Empresa_IDesc", "Obra_IDesc", "InsumoPl_IDesc", empresa, obra, insumo, "PlMes_IDesc", mes)
+    End Sub
+
+    ''' <summary>
+    ''' Deletes the monthly rows of the input (InsumoMes); mes "" for every month.
+    ''' </summary>
+    Public Sub ExcluirInsumoMes(ByVal empresa As Integer, ByVal obra As String, ByVal insumo As String, ByVal mes As String)
+        ExcluirRegistrosDoInsumo("InsumoMes", "Empresa_insm", "Obra_insm", "CodIns_insm", empresa, obra, insumo, "Mes_insm", mes)
+    End Sub
+
+    ''' <summary>
+    ''' Deletes the links of the input to sales or receipts (InsVinculo).
+    ''' </summary>
+    Public Sub ExlcuirInsVinculo(ByVal empresa As Integer, ByVal obra As String, ByVal insumo As String)
+        ExcluirRegistrosDoInsumo("InsVinculo", "Empresa_iv", "Obra_iv", "CodIns_Iv", empresa, obra, insumo)
+    End Sub
+
+    ''' <summary>
+    ''' Deletes the expense links of the input (InsVincDesp).
+    ''' </summary>
+    Public Sub ExlcuirInsVincDesp(ByVal empresa As Integer, ByVal obra As String, ByVal insumo As String)
+        ExcluirRegistrosDoInsumo("InsVincDesp", "Empresa_Ivd", "Obra_Ivd", "CodIns_Ivd", empresa, obra, insumo)
+    End Sub
+
+    ''' <summary>
+    ''' Deletes the input of the work (Insumos).
+    ''' </summary>
+    Public Sub ExcluirInsumos(ByVal empresa As Integer, ByVal obra As String, ByVal insumo As String)
+        ExcluirRegistrosDoInsumo("Insumos", "Empresa_ins", "Obra_ins", "Cod_ins", empresa, obra, insumo)
+    End Sub
+
+    ''' <summary>
+    ''' Deletes the SI change history of the input (HistoricoAlteracaoSI).
+    ''' </summary>
+    Public Sub ExcluirHistoricoSiPorInsumo(ByVal empresa As Integer, ByVal obra As String, ByVal insumo As String)
+        ExcluirRegistrosDoInsumo("HistoricoAlteracaoSI", "Empresa_hsi", "Obra_hsi", "Ins_hsi", empresa, obra, insumo)
+    End Sub
+
+    ''' <summary>
+    ''' The rows of the input in the budget matrix of the planning (CompInsMatriz).
+    ''' </summary>
+    Public Function ConsultarCompinsMatrizPorInsumo(ByVal empresa As Integer, ByVal obra As String, ByVal insumo As String) As Repositorio.CompInsMatriz
+        Dim oCompInsMatriz As New Repositorio.CompInsMatriz
+        With oCompInsMatriz.Where
+            .Empresa_CinsM.Value = empresa
+            .Obra_CinsM.Value = obra
+            .Ins_CinsM.Value = insumo
+        End With
+        oCompInsMatriz.Query.Load("AND")
+        Return oCompInsMatriz
+    End Function
+
+    ''' <summary>
+    ''' The planned product of the contract with its item (PlanProd); no row when there is none.
+    ''' </summary>
+    Public Function ConsultarPlanProdPorChave(ByVal empresa As Short, ByVal obra As String, ByVal produto As Integer, ByVal contrato As Integer, ByVal item As String) As Repositorio.PlanProd
+        Dim oPlanProd As New Repositorio.PlanProd
+        With oPlanProd.Where
+            .Empresa_ppl.Value = empresa
+            .Obra_ppl.Value = obra
+            .Prod_ppl.Value = produto
+            .Contrato_ppl.Value = contrato
+            .Item_ppl.Value = item
+        End With
+        oPlanProd.Query.Load("AND")
+        Return oPlanProd
+    End Function
+
+    ''' <summary>
+    ''' The planned services of the month (PlanServ) of the given keys
+    ''' "empresa|obra|produto|contrato|item|servico||dd/MM/yyyy", separated by commas.
+    ''' </summary>
+    Public Function ConsultarPlanServPorChaves(ByVal chaves As String) As Repositorio.PlanServ
+        Dim oPlanServ As New Repositorio.PlanServ
+        Dim parametros As New System.Collections.Specialized.ListDictionary
+        Dim condicoes As New List(Of String)
+        Try
+            For Each chave As String In chaves.Split(","c).Distinct()
+                Dim partes() As String = chave.Trim().Split("|"c)
+                If partes.Length < 8 Then Continue For
+                Dim i As Integer = condicoes.Count
+                parametros.Add(UAUADODBUtil.CriaADODBAParameter("@Emp" & i, SqlDbType.SmallInt), CShort(partes(0)))
+                parametros.Add(UAUADODBUtil.CriaADODBAParameter("@Obra" & i, SqlDbType.VarChar, 10), partes(1))
+                parametros.Add(UAUADODBUtil.CriaADODBAParameter("@Prod" & i, SqlDbType.Int), CInt(partes(2)))
+                parametros.Add(UAUADODBUtil.CriaADODBAParameter("@Cont" & i, SqlDbType.Int), CInt(partes(3)))
+                parametros.Add(UAUADODBUtil.CriaADODBAParameter("@Item" & i, SqlDbType.VarChar, 50), partes(4))
+                parametros.Add(UAUADODBUtil.CriaADODBAParameter("@Serv" & i, SqlDbType.VarChar, 50), partes(5))
+                parametros.Add(UAUADODBUtil.CriaADODBAParameter("@Mes" & i, SqlDbType.DateTime),
+                               Date.ParseExact(partes(7), "dd/MM/yyyy", Globalization.CultureInfo.InvariantCulture))
+                condicoes.Add(String.Format("(Empresa_pls = @Emp{0} AND Obra_pls = @Obra{0} AND Prod_pls = @Prod{0} AND Contrato_pls = @Cont{0} " &
+                                            "AND Item_pls = @Item{0} AND Serv_pls = @Serv{0} AND Mes_pls = @Mes{0})", i))
+            Next
+            If condicoes.Count = 0 Then condicoes.Add("1 = 0")
+            oPlanServ.LoadFromSql("SELECT * FROM PlanServ WHERE " & String.Join(" OR ", condicoes), parametros)
+            Return oPlanServ
+        Catch ex As Exception
+            Throw
+        End Try
+    End Function
+
+    Public Sub InserirPlanServ(ByVal info As Repositorio.PlanServInfo)
+        Using oPlanServ As New Repositorio.PlanServ
+            oPlanServ.Insert(info)
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' The pending SIs (SiPend) of the other inputs of the same planned service in the month: the
+    ''' sources a transfer of budget to insumoDestino can draw on.
+    ''' </summary>
+    Public Function ConsultarSiPendInsumosMesmoServico(ByVal empresa As Short, ByVal obra As String, ByVal produto As Integer, ByVal contrato As Integer,
+                                                       ByVal item As String, ByVal servico As String, ByVal mes As Date, ByVal insumoDestino As String) As Repositorio.SiPend
+        Dim oSiPend As New Repositorio.SiPend
+        Try
+            With oSiPend.Where
+                .Empresa_si.Value = empresa
+                .Obra_si.Value = obra
+                .Prod_si.Value = produto
+                .Contrato_si.Value = contrato
+                .Item_si.Value = item
+                .Comp_si.Value = servico
+                .PlMes_si.Value = mes
+                .Ins_si.Value = insumoDestino
+                .Ins_si.Operator = WhereParameter.Operand.NotEqual
+            End With
+            oSiPend.Query.Load("AND")
+            Return oSiPend
+        Catch ex As Exception
+            Throw
+        End Try
+    End Function
+
+    ''' <summary>
+    ''' The quantity of the service already tracked (AcServico) in the month, 0 when none was.
+    ''' </summary>
+    Public Function ConsultarQtdeAcompServico(ByVal empresa As Integer, ByVal obra As String, ByVal contrato As Integer, ByVal produto As Integer,
+                                              ByVal item As String, ByVal servico As String, ByVal mes As Date) As Double
+        Dim oAcServico As New Repositorio.AcServico
+        Dim parametros As New System.Collections.Specialized.ListDictionary
+        Try
+            With parametros
+                .Add(Repositorio.AcServico.Parameters.Empresa_acs, empresa)
+                .Add(Repositorio.AcServico.Parameters.Obra_acs, obra)
+                .Add(Repositorio.AcServico.Parameters.Contrato_acs, contrato)
+                .Add(Repositorio.AcServico.Parameters.Prod_acs, produto)
+                .Add(Repositorio.AcServico.Parameters.Item_acs, item)
+                .Add(Repositorio.AcServico.Parameters.Serv_acs, servico)
+                .Add(Repositorio.AcServico.Parameters.Mes_acs, mes)
+            End With
+            oAcServico.LoadFromSql(String.Format("SELECT COALESCE(SUM(Qtde_acs), 0) AS Qtde_acs FROM AcServico " &
+                                                 "WHERE Empresa_acs = {0} AND Obra_acs = {1} AND Contrato_acs = {2} AND Prod_acs = {3} " &
+                                                 "AND Item_acs = {4} AND Serv_acs = {5} AND Mes_acs = {6}",
+                                                 Repositorio.AcServico.Parameters.Empresa_acs.Name, Repositorio.AcServico.Parameters.Obra_acs.Name,
+                                                 Repositorio.AcServico.Parameters.Contrato_acs.Name, Repositorio.AcServico.Parameters.Prod_acs.Name,
+                                                 Repositorio.AcServico.Parameters.Item_acs.Name, Repositorio.AcServico.Parameters.Serv_acs.Name,
+                                                 Repositorio.AcServico.Parameters.Mes_acs.Name), parametros)
+            If oAcServico.RowCount = 0 OrElse IsDBNull(oAcServico.GetColumn("Qtde_acs")) Then Return 0
+            Return CDbl(oAcServico.GetColumn("Qtde_acs"))
+        Catch ex As Exception
+            Throw
+        End Try
+    End Function
+
+    ''' <summary>
+    ''' The first month in which the service is planned (PlanServ) after the last month closed
+    ''' (Volta) for the work; every planned month counts when none is closed. Date.MinValue when
+    ''' the service has no planned month after the closing.
+    ''' </summary>
+    Public Function RetornarPrimeiroMesServicoAposFechamentoMesObraPorChave(ByVal empresa As Integer, ByVal obra As String, ByVal produto As Integer,
+                                                                            ByVal contrato As Integer, ByVal item As String, ByVal servico As String) As Date
+        Dim oPlanServ As New Repositorio.PlanServ
+        Dim parametros As New System.Collections.Specialized.ListDictionary
+        Dim strSQL As New System.Text.StringBuilder
+        Try
+            With parametros
+                .Add(Repositorio.PlanServ.Parameters.Empresa_pls, empresa)
+                .Add(Repositorio.PlanServ.Parameters.Obra_pls, obra)
+                .Add(Repositorio.PlanServ.Parameters.Prod_pls, produto)
+                .Add(Repositorio.PlanServ.Parameters.Contrato_pls, contrato)
+                .Add(Repositorio.PlanServ.Parameters.Item_pls, item)
+                .Add(Repositorio.PlanServ.Parameters.Serv_pls, servico)
+            End With
+            With strSQL
+                .Append("SELECT TOP 1 Mes_pls FROM PlanServ ")
+                .AppendFormat("WHERE Empresa_pls = {0} AND Obra_pls = {1} ", Repositorio.PlanServ.Parameters.Empresa_pls.Name, Repositorio.PlanServ.Parameters.Obra_pls.Name)
+                .AppendFormat("AND Prod_pls = {0} AND Contrato_pls = {1} ", Repositorio.PlanServ.Parameters.Prod_pls.Name, Repositorio.PlanServ.Parameters.Contrato_pls.Name)
+                .AppendFormat("AND Item_pls = {0} AND Serv_pls = {1} ", Repositorio.PlanServ.Parameters.Item_pls.Name, Repositorio.PlanServ.Parameters.Serv_pls.Name)
+                .Append("AND Mes_pls > COALESCE((SELECT MAX(Mes_vo) FROM Volta WHERE Empresa_vo = Empresa_pls AND Obra_vo = Obra_pls), '19000101') ")
+                .Append("ORDER BY Mes_pls")
+            End With
+            oPlanServ.LoadFromSql(strSQL.ToString, parametros)
+            If oPlanServ.RowCount = 0 Then Return Date.MinValue
+            Return oPlanServ.Mes_pls
+        Catch ex As Exception
+            Throw
+        End Try
+    End Function
+
+    ''' <summary>
+    ''' Saves the changes to the planned input of the month (CompIns).
+    ''' </summary>
+    Public Sub AtualizarCompins(ByVal info As Repositorio.CompInsInfo)
+        Using oCompIns As New Repositorio.CompIns
+            oCompIns.Alter(info)
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' The team productivity that divides the service quantity of an input in the SIs: the
+    ''' service's ProdEq_plt (PlanTotal) when the input is of type 1 or 2 and the productivity is
+    ''' above zero, 1 otherwise (as in the SI projection).
+    ''' </summary>
+    Public Function ConsultarProducaoEquipeSI(ByVal empresa As Integer, ByVal obra As String, ByVal item As String, ByVal contrato As Integer,
+                                              ByVal produto As Integer, ByVal servico As String, ByVal insumo As String) As Double
+        Dim oInsumos As New Repositorio.Insumos
+        Try
+            Dim planTotal As Repositorio.PlanTotalInfo = ConsultarPlanTotalPorChave(empresa, obra, item, servico, produto, contrato)
+            If planTotal Is Nothing OrElse planTotal.ProdEq_plt <= 0 Then Return 1
+            oInsumos.LoadByPrimaryKey(insumo, CShort(empresa), obra)
+            If oInsumos.RowCount = 0 Then Return 1
+            If oInsumos.Tipo_ins = 1 OrElse oInsumos.Tipo_ins = 2 Then Return planTotal.ProdEq_plt
+            Return 1
+        Catch ex As Exception
+            Throw
+        End Try
+    End Function
+
 End Class

@@ -73,6 +73,73 @@ Partial Public Class GerProcessoPagamento
     End Function
 
     ''' <summary>
+    ''' Saves the receipt rows (Entrada) of the process items, each stamped with the process number.
+    ''' </summary>
+    Public Function AtualizarEntradaDoItemDoProcesso(ByVal processo As ProcessoPagamento) As ResultadoExecucao
+        Dim resultado As New ResultadoExecucao
+        Dim entidade As New Entrada
+
+        Try
+            For Each itemProcesso As ItensProcessoPagamento In processo.ListaItensProcesso
+                For Each entradaInfo As EntradaInfo In itemProcesso.ListaEntrada
+                    entradaInfo.NumProc_ent = processo.Dados_proc.Num_Proc
+                    entidade.Insert(entradaInfo)
+                Next
+            Next
+
+            resultado.Sucesso = True
+            Return resultado
+        Catch ex As Exception
+            Throw
+        End Try
+    End Function
+
+    ''' <summary>
+    ''' Saves the delivery history rows (HistoricoEntrega) of the process items, each stamped with
+    ''' the process number.
+    ''' </summary>
+    Public Function AtualizarHistoricoEntregaDoItemDoProcesso(ByVal processo As ProcessoPagamento) As ResultadoExecucao
+        Dim resultado As New ResultadoExecucao
+        Dim entidade As New HistoricoEntrega
+
+        Try
+            For Each itemProcesso As ItensProcessoPagamento In processo.ListaItensProcesso
+                For Each historicoInfo As HistoricoEntregaInfo In itemProcesso.ListaHistoricoEntrega
+                    historicoInfo.NumProc_Hen = processo.Dados_proc.Num_Proc
+                    entidade.Insert(historicoInfo)
+                Next
+            Next
+
+            resultado.Sucesso = True
+            Return resultado
+        Catch ex As Exception
+            Throw
+        End Try
+    End Function
+
+    ''' <summary>
+    ''' Saves the stock rows (FEstoque) of the process items, each stamped with the process number.
+    ''' </summary>
+    Public Function AtualizarFEstoqueDoItemDoProcesso(ByVal processo As ProcessoPagamento) As ResultadoExecucao
+        Dim resultado As New ResultadoExecucao
+        Dim entidade As New FEstoque
+
+        Try
+            For Each itemProcesso As ItensProcessoPagamento In processo.ListaItensProcesso
+                For Each estoqueInfo As FEstoqueInfo In itemProcesso.ListaFEstoque
+                    estoqueInfo.NumProc_Est = processo.Dados_proc.Num_Proc
+                    entidade.Insert(estoqueInfo)
+                Next
+            Next
+
+            resultado.Sucesso = True
+            Return resultado
+        Catch ex As Exception
+            Throw
+        End Try
+    End Function
+
+    ''' <summary>
     ''' Sucesso becomes True only after Insert returns; a failure surfaces as an exception, not as
     ''' Sucesso = False.
     ''' </summary>

@@ -102,7 +102,7 @@ Partial Public Class GerProcessoPagamento
 
 
             'Valida se o usuário possui permissão de atualizar processos
-            If Not clsPermissoes.UsuarioPossuiPermissao(usuario, empresa, obra, PermissoesUsuarioRecurso.FIQ, EnumPermissaoUAU.Inclusao).TemPermissao Then
+            If Not clsPermissoes.UsuarioPossuiPermissao(usuario, empresa, obra, ProgramasPermUAU.FIQ, EnumPermissaoUAU.Inclusao).TemPermissao Then
                 ' Both guards return before any parcel is read, so a user without the FIQ
                 ' inclusion permission changes nothing.
                 Return False

@@ -155,6 +155,13 @@ Partial Public Class GerProcessoPagamento : Implements IDisposable
         distribuicaoLucrosDividendos
         vendaCarteira
         integracaoFolhaPagamento
+        ''' <summary>
+        ''' Purchase and transfer orders: no process type (0 to 29 above) stands for them, so they
+        ''' take the next free values.
+        ''' </summary>
+        PedidoCompra
+        PedidoTransferencia
+        Transferencia
     End Enum
     Public Enum EnumPermAssistPgto
         pagamentoAvulso

@@ -41,7 +41,7 @@ Partial Public Class GerPropostaVenda
 
     Public Enum EnumStatusProposta
         ''' <summary>
-        ''' Values run 1 to 7; 0 matches no status.
+        ''' Values run 1 to 9; 0 matches no status.
         ''' </summary>
         Ativa = 1
         Confirmada
@@ -50,6 +50,8 @@ Partial Public Class GerPropostaVenda
         Vendida
         Quitada
         Enviada
+        Concluida
+        AguardandoLiberacaoFaturamento
     End Enum
 
     ''' <summary>

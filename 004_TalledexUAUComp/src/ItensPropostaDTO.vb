@@ -43,4 +43,12 @@ Public Class ItensPropostaDTO
     ''' </summary>
     Property ValorComissaoDireta As Double
     Property PercentualComissao As Double
+    ''' <summary>
+    ''' The unit by client, branch, lot and block, with its sale value.
+    ''' </summary>
+    Property numcli As Integer
+    Property numFilial As Integer
+    Property numlot As String
+    Property numQuadra As String
+    Property valVendaItem As Double
 End Class

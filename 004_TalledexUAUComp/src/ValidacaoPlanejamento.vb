@@ -22,6 +22,14 @@ Public Class ValidacaoPlanejamento
         PrecoArredondado
         TotalSolicitadoPLArredondado
     End Enum
+
+    ''' <summary>
+    ''' Values of Origem. Geral is 0, the origin the approval queries read as planning
+    ''' (Origem_sap = 0), and the value of an Origem never set.
+    ''' </summary>
+    Public Enum EnOrigem
+        Geral = 0
+    End Enum
     Private _ListaAprovacaoPlanej As New List(Of PlanejamentoModelo)
     Private EmpresaObraValue As String = ""
     Public ReadOnly Property EmpresaObra As String

@@ -83,7 +83,7 @@ Partial Public Class GerAcompEntrega
 
         Try
             retorno.Sucesso = True
-            validaPerm = New GerPermissoes().UsuarioPossuiPermissao(usuario, procAcomp.dadosProc.Empresa_proc, procAcomp.dadosProc.Obra_Proc, "ALACOMPENT", EnumPermissaoUAU.LER_ALTERAR)
+            validaPerm = New GerPermissoes().UsuarioPossuiPermissao(usuario, procAcomp.dadosProc.Empresa_proc, procAcomp.dadosProc.Obra_Proc, "ALACOMPENT", EnumPermissaoUAU.Alteracao)
             If Not validaPerm.TemPermissao Then
                 retorno.Sucesso = False
                 retorno.Mensagem = validaPerm.MensValidacao

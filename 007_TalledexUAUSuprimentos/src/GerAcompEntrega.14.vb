@@ -495,7 +495,7 @@ Partial Public Class GerAcompEntrega
                              CShort(empresa),
                              obra,
                              "ALACOMPTOLERANCIA",
-                             EnumPermissaoUAU.Execucao)
+                             EnumPermissaoUAU.Executar)
 
                         If Not val.TemPermissao Then
                             rest.Mensagem = val.MensValidacao

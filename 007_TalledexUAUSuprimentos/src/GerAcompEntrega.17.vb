@@ -139,9 +139,9 @@ Partial Public Class GerAcompEntrega
         Try
             resultado.Sucesso = True
             Using oPermissoes As New Comp.GerPermissoes
-                ' Confirming a delivery needs the Confirmar level on the "ALACOMPENT" permission
-                ' for this company and site.
-                oSeguranca = oPermissoes.UsuarioPossuiPermissao(usuarioLogado, CodEmpresa, CodObra, "ALACOMPENT", Comp.EnumPermissaoUAU.Confirmar)
+                ' Confirming a delivery needs the Autorizacao_Aprovacao level on the "ALACOMPENT"
+                ' permission for this company and site.
+                oSeguranca = oPermissoes.UsuarioPossuiPermissao(usuarioLogado, CodEmpresa, CodObra, "ALACOMPENT", Comp.EnumPermissaoUAU.Autorizacao_Aprovacao)
                 If Not oSeguranca.TemPermissao Then
                     resultado.Sucesso = False
                     ' The company and site descriptions are looked up only when permission is

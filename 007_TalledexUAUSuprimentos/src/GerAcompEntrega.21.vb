@@ -95,7 +95,7 @@ Partial Public Class GerAcompEntrega
             End If
 
             'Caso o usuário não possua a permissão para alterar a tolerância então não pode alterar o preco e qtd
-            Dim validacao = repPermissoes.UsuarioPossuiPermissao(usuario, "ALACOMPTOLERANCIA", EnumPermissaoUAU.Acao)
+            Dim validacao = repPermissoes.UsuarioPossuiPermissao(usuario, "ALACOMPTOLERANCIA", EnumPermissaoUAU.Executar)
             If Not validacao.TemPermissao Then
                 resultado.Mensagem = validacao.MensValidacao
                 Return resultado
@@ -219,7 +219,7 @@ Partial Public Class GerAcompEntrega
             End If
 
             'Caso o usuário não possua a permissão para alterar a tolerância então não pode alterar o preco e qtd
-            Dim validacao = repPermissoes.UsuarioPossuiPermissao(usuario, "ALACOMPTOLERANCIA", EnumPermissaoUAU.Acao)
+            Dim validacao = repPermissoes.UsuarioPossuiPermissao(usuario, "ALACOMPTOLERANCIA", EnumPermissaoUAU.Executar)
             If Not validacao.TemPermissao Then
                 resultado.Mensagem = validacao.MensValidacao
                 Return resultado

@@ -1977,7 +1977,7 @@ String.Format("SELECT Cod_ins
                 ' The comment key is "Insumo " or "CompGeral " followed by the code, depending on
                 ' the item type.
                 _comandosSQL.AdicionarComando(gerenciadorAnexo.GerarSqlInserirComentario(UAUInfra.ContextoSeguranca.UsuarioUAU, 0, GerAnexo.TipoComentario.Comentario, $"{If(tipo = EnumTipoItemAcordoCorporativo.Insumo, "Insumo ", "CompGeral ")}{codigo}", textoComentario))
-                _comandosSQL.AdicionarComando(gerenciadorAnexo.MontarOuExecutarSqlParaAtualizacaoDoCampoAnexo(GerAnexo.TipoAnexo.Comentario, $"{If(tipo = EnumTipoItemAcordoCorporativo.Insumo, "Insumo ", "CompGeral ")}{codigo}", ""))
+                _comandosSQL.AdicionarComando(gerenciadorAnexo.MontarOuExecutarSqlParaAtualizacaoDoCampoAnexo(GerAnexo.TipoAnexo.Comentario, $"{If(tipo = EnumTipoItemAcordoCorporativo.Insumo, "Insumo ", "CompGeral ")}{codigo}", "", GerAnexo.TipoAtualizacaoAnexo.Adiciona, False))
             End If
             ' When blnExecutarComando is False, the comment commands stay queued in _comandosSQL
             ' for a later ExecutarComandos.

@@ -1028,7 +1028,7 @@ Public Class GerAplicacaoEstoque
 
             Next
 
-            If vapParametroObra.RealizouFechamento(GerVolta.TipoVolta.Obra, requisicao.CodigoEmpresa, requisicao.CodigoObra, requisicao.MesAplicacao, True) Then
+            If vapParametroObra.RealizouFechamento(GerVolta.TipoVolta.Mes, requisicao.CodigoEmpresa, requisicao.CodigoObra, requisicao.MesAplicacao, True) Then
                 resultado.Sucesso = False
                 resultado.AddMensagem($"Não é possível gerar requisição para o mês {Format(requisicao.MesAplicacao, "dd/MM/yyyy")}, pois o mesmo já está fechado!")
             End If

@@ -119,7 +119,7 @@ Public Class GerCotacao : Implements IOtimizadorMelhorCompra
 
                                     Call sqlNoQuery.AdicionarComando(compAnexos.MontarOuExecutarSqlParaAtualizacaoDoCampoAnexo(Comp.GerAnexo.TipoAnexo.Comentario,
                                                                             String.Format("SIMULACOESCONF {0}-{1}-{2}", listaParcelas(indice).ObraCot_parc, numCotacao, simulacao),
-                                                                            parcCot.Empresa_parc, Comp.GerAnexo.TipoAtualizacaoAnexo.ComandoSQL))
+                                                                            parcCot.Empresa_parc, Comp.GerAnexo.TipoAtualizacaoAnexo.Adiciona, False))
                                     srtGeraInsertParcela = True
                                 End If
                             Next

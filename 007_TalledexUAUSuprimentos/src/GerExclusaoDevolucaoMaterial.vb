@@ -93,7 +93,7 @@ Public Class GerExclusaoDevolucaoMaterial
             geSiAp.MoedaAtiva = "R$"
             ' A default payment date, meaning none was found, is passed as an empty string.
             ' The discount amount comes from the installment itself.
-            Return geSiAp.DistribuirDescontoAcrescimoItemProcesso(empresa, obra, processo, Nothing, Nothing, Byte.Parse(Obras.GerSiAprov.TpLancDescAcresc.Desconto), Obras.GerSiAprov.FechamentoAutomatico.Nao, False, If(data = Nothing, "", data), vlrDesconto, Obras.GerSiAprov.ProcessoApropDataPagto.ProcessoNaoApropDataPagto)
+            Return geSiAp.DistribuirDescontoAcrescimoItemProcesso(empresa, obra, processo, Nothing, Nothing, Byte.Parse(Obras.GerSiAprov.TpLancDescAcresc.Desconto), Obras.GerSiAprov.FechamentoAutomatico.fecNao, False, If(data = Nothing, "", data), vlrDesconto, Obras.GerSiAprov.ProcessoApropDataPagto.Nao)
         Catch ex As Exception
             Throw
         End Try
@@ -121,7 +121,7 @@ Public Class GerExclusaoDevolucaoMaterial
         Dim resultadoExecucao As New ResultadoExecucao
         Dim geVolta As New GerVolta
         Try
-            If geVolta.RealizouFechamento(GerVolta.TipoVolta.VoltarDocumento, empresa, obra, mes, True) Then
+            If geVolta.RealizouFechamento(GerVolta.TipoVolta.Mes, empresa, obra, mes, True) Then
                 resultadoExecucao.Mensagem = String.Format("Não é possível prosseguir com a exclusão da devolução de material, pois o mês {0} está fechado, verifique.", mes.ToString("MM/yyyy"))
             End If
             ' Success means no message was set.
@@ -174,7 +174,7 @@ Public Class GerExclusaoDevolucaoMaterial
         Dim resultadoExecucao As New ResultadoExecucao
         Dim geVolta As New GerVolta
         Try
-            If geVolta.RealizouFechamento(GerVolta.TipoVolta.VoltarDocumento, empresa, obra, mes, True) Then
+            If geVolta.RealizouFechamento(GerVolta.TipoVolta.Mes, empresa, obra, mes, True) Then
                 resultadoExecucao.Mensagem = "Não é possível voltar requisição de um mês fechado."
             End If
             resultadoExecucao.Sucesso = resultadoExecucao.Mensagem.Trim = ""

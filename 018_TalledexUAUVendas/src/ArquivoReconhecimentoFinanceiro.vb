@@ -108,7 +108,7 @@ Public Class ArquivoReconhecimentoFinanceiro
             Dim LEmpresasConta As List(Of DTOEmpresaConta) = New List(Of DTOEmpresaConta)
 
             ' Accounts are loaded regardless of active status.
-            CCorrente = GerCCorrente.ConsultasCCorrenteSemUsuarioContaVinculo(104, 1, Comp.EnumStatusAtivoInativoFiltro.Todos)
+            CCorrente = GerCCorrente.ConsultasCCorrenteSemUsuarioContaVinculo(104, 1, Comp.EnumStatusAtivoInativoFiltro.Ambos)
             While Not CCorrente.DefaultView.EOF
                 Dim empresaConta = New DTOEmpresaConta
                 empresaConta.Empresa = CCorrente.Empresa_banco

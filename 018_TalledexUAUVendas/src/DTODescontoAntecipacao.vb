@@ -126,4 +126,25 @@ Public Class DTODescontoAntecipacao : Implements IDisposable
         End Get
     End Property
 
+    ''' <summary>
+    ''' TipoDesconto_cd of the campaign; the range campaigns of DescontoAntecipadoPorFaixa are read with 0.
+    ''' </summary>
+    Public Enum eTipoDesconto
+        Antecipacao_Faixa = 0
+    End Enum
+
+    ''' <summary>
+    ''' TipoObra_cda: rate rows stored with 2 serve every kind of obra.
+    ''' </summary>
+    Public Enum eTipoObra
+        Todas = 2
+    End Enum
+
+    ''' <summary>
+    ''' Quitacao as GerCampanhaDesconto reads it: 1 when the selected instalments settle the sale, 0 when they are paid in advance.
+    ''' </summary>
+    Public Enum eTipoCalculoQuitacao
+        Antecipam_parcelas = 0
+    End Enum
+
 End Class

@@ -105,7 +105,7 @@ Partial Public Class GerVendaCarteira
         Dim drErro As DataRow
 
         dtErro = CriarDataTableConsultar()
-        rst = gerCap.ConsultarCAP("", 0, EnumStatus.Todos).UAURecordset
+        rst = gerCap.ConsultarCAP("", 0, EnumStatus.Ambos).UAURecordset
         While Not rst.EOF
             drErro = CriarDataTableRow(dtErro)
             drErro("Codigo_str") = rst.Fields("Codigo_cger").Value
@@ -190,7 +190,7 @@ Partial Public Class GerVendaCarteira
 
         dtErro = CriarDataTableConsultar()
         ' Only approved sale models are returned, whether active or inactive.
-        rst = gerModeloVenda.ConsultarModeloVenda(obrLoc, empr, 0, EnumStatusAtivoInativoFiltro.Todos, Nothing, True, "", 0, EnumStatusPendenteAprovadoFiltro.Aprovado)
+        rst = gerModeloVenda.ConsultarModeloVenda(obrLoc, empr, 0, EnumStatusAtivoInativoFiltro.Ambos, Nothing, True, "", 0, EnumStatusPendenteAprovadoFiltro.Aprovado)
         While Not rst.EOF
             drErro = CriarDataTableRow(dtErro)
             drErro("Codigo_int") = rst.Fields("Num_Mven").Value

@@ -494,7 +494,7 @@ Partial Public Class ApropriacaoDataPagamento
                 If parcProc.RowCount > 0 Then
                     valorVincProc = parcProc.ValorParc_Proc
                 Else
-                    contasPagasProc = gerProcPagamento.ConsultarContasPagas(empresa, obra, processo, GerProcessoPagamento.StatusContasPagas.Pagas, parcela)
+                    contasPagasProc = gerProcPagamento.ConsultarContasPagas(empresa, obra, processo, GerProcessoPagamento.StatusContasPagas.Pago, parcela)
                     While Not (contasPagasProc.DefaultView.EOF)
                         ' Paid amount net of its surcharge, with its discount added back.
                         valorVincProc += Dec(contasPagasProc.ValorProc_Pag - contasPagasProc.AcrescParc_Pag + contasPagasProc.DescParc_Pag)
@@ -510,7 +510,7 @@ Partial Public Class ApropriacaoDataPagamento
                         valorDescVincProc += parcProc.ValorParc_Proc
                     Else
                         contasPagasProc = New ContasPagas
-                        contasPagasProc = gerProcPagamento.ConsultarContasPagas(empresa, obra, acrescDesc.NumProcFilho_Acd, GerProcessoPagamento.StatusContasPagas.Pagas, acrescDesc.NumParcFilho_Acd)
+                        contasPagasProc = gerProcPagamento.ConsultarContasPagas(empresa, obra, acrescDesc.NumProcFilho_Acd, GerProcessoPagamento.StatusContasPagas.Pago, acrescDesc.NumParcFilho_Acd)
                         While Not (contasPagasProc.DefaultView.EOF)
                             valorDescVincProc += Dec(contasPagasProc.ValorProc_Pag - contasPagasProc.AcrescParc_Pag + contasPagasProc.DescParc_Pag)
                             contasPagasProc.MoveNext()

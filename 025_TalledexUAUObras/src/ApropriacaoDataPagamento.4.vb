@@ -249,7 +249,7 @@ Partial Public Class ApropriacaoDataPagamento
          Using gerContratos As New Comp.GerContratos
             ' Advance handling for the origin items runs only when the process has contract
             ' additive SI rows.
-            Dim dsAditivosPL As Dal.Dados = gerContratos.ConsultarAdContSiPorProcesso(empresaEfetivada, obraEfetivada, processoEfetivado)
+            Dim dsAditivosPL As Repositorio.AdContSi = gerContratos.ConsultarAdContSiPorProcesso(empresaEfetivada, obraEfetivada, processoEfetivado)
             If dsAditivosPL.RowCount <> 0 Then
                For Each itemProcSIInfo_origem In _listaOrigem
                   EfetivarAlteracaoAdiantamento(itemProcSIInfo_origem)

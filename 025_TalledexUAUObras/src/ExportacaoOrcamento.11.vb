@@ -65,8 +65,8 @@ Partial Public Class ExportacaoOrcamento
                     ListaMesesFechados.Add(New ExportacaoOrcamento.FechamentoMes With {.Empresa = infoPlanilha.Empresa_pla,
                                                                             .Obra = infoPlanilha.Obra_pla,
                                                                             .Mes = auxDataAux,
-                                                                            .Fechado = _listaMesesFechadosObra.Any(Function(cm) cm.DINI_vol >= CDate(auxDataAux))})
-                    If _listaMesesFechadosObra.Any(Function(cm) cm.DINI_vol < CDate(auxDataAux)) Then
+                                                                            .Fechado = _listaMesesFechadosObra.Any(Function(cm) cm.Mes_vo >= CDate(auxDataAux))})
+                    If _listaMesesFechadosObra.Any(Function(cm) cm.Mes_vo < CDate(auxDataAux)) Then
                         companho = True
                     End If
                 Else

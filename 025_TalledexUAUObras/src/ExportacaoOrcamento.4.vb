@@ -159,9 +159,9 @@ Partial Public Class ExportacaoOrcamento
 
                         ' validar se o orçamento já está incluso no PlanOrca para o produto do orçamento
                         If _sincronizarOrcPlan Then
-                            If Not _listOrcaPlan.Any(Function(orcaPlan) orcaPlan.Prod_oop = infoPlanilha.Produto AndAlso
-                                                                      orcaPlan.Cont_oop = infoPlanilha.Contrato AndAlso
-                                                                      orcaPlan.Num_oop = infoPlanilha.Num_pla) Then
+                            If Not _listOrcaPlan.Any(Function(orcaPlan) orcaPlan.Prod_op = infoPlanilha.Produto AndAlso
+                                                                      orcaPlan.Contrato_op = infoPlanilha.Contrato AndAlso
+                                                                      orcaPlan.NumPla_op = infoPlanilha.Num_pla) Then
                                 ' The product and contract come from the first pending sheet. All
                                 ' sheets in the group share the same cost type.
                                 _dtOrcaPlan.Rows.Add(MontarDataRowOrcaPlan(_dtOrcaPlan, infoPlanilha.Num_pla, listPlanServSincronizacao.First.Produto, listPlanServSincronizacao.First.Contrato))

@@ -448,7 +448,7 @@ Public Class GerControleStatusPlanejamento
             End If
 
             '' Gerando Comp Real de inativação para o insumo 
-            If (acaoInat = Sistema.NaoSim.Sim) Then
+            If (acaoInat = Comp.enumSimNao.Sim) Then
                 EventosAcoesValue.onExecutarAcao($"Gerando a composição real dos insumos inativados vinculados ao produto selecionado '{numeroProduto}'.", 80, 100)
 
                 vinculoPL.Empresa = codigoEmpresa
@@ -607,7 +607,7 @@ Public Class GerControleStatusPlanejamento
 
 
             '' Gerando Comp Real de inativação para o insumo 
-            If (acaoInat = Sistema.NaoSim.Sim) Then
+            If (acaoInat = Comp.enumSimNao.Sim) Then
                 vinculoPL.Empresa = codigoEmpresa
                 vinculoPL.Obra = codigoObra
                 vinculoPL.Produto = numeroProduto
@@ -745,7 +745,7 @@ Public Class GerControleStatusPlanejamento
             projecao.item = codigoItemPl
             projecao.servico = codigoServico
 
-            If (acaoInat = Sistema.NaoSim.Sim) Then
+            If (acaoInat = Comp.enumSimNao.Sim) Then
                 gerOrcamento.RemoverVinculoPlanejamentoComOrcamentoPorServico(codigoEmpresa, codigoObra, numeroProduto, numeroContrato, codigoItemPl, codigoServico)
             End If
 
@@ -771,7 +771,7 @@ Public Class GerControleStatusPlanejamento
             InativarHierarquiaItemServicoPlanejamento(codigoEmpresa, codigoObra, numeroProduto, numeroContrato, codigoItemPl, "-1")
 
             ''Gerando Comp Real de inativação para o servico inativado
-            If (acaoInat = Sistema.NaoSim.Sim) Then
+            If (acaoInat = Comp.enumSimNao.Sim) Then
                 vinculoPL.Empresa = codigoEmpresa
                 vinculoPL.Obra = codigoObra
                 vinculoPL.Produto = numeroProduto
@@ -1012,7 +1012,7 @@ Public Class GerControleStatusPlanejamento
             projecao.servico = codigoServico
             projecao.insumo = codigoInsumo
 
-            If (acaoInat = Sistema.NaoSim.Sim) Then
+            If (acaoInat = Comp.enumSimNao.Sim) Then
                 gerOrcamento.RemoverVinculoPlanejamentoComOrcamentoPorInsumo(codigoEmpresa, codigoObra, numeroProduto, numeroContrato,
                                                                 codigoItemPl, codigoServico, codigoInsumo, False)
             End If
@@ -1033,7 +1033,7 @@ Public Class GerControleStatusPlanejamento
             End If
 
             ''Gerando Comp Real de inativação para o insumo inativado
-            If (acaoInat = Sistema.NaoSim.Sim) Then
+            If (acaoInat = Comp.enumSimNao.Sim) Then
                 vinculoPL.Empresa = codigoEmpresa
                 vinculoPL.Obra = codigoObra
                 vinculoPL.Produto = numeroProduto
@@ -1247,7 +1247,7 @@ Public Class GerControleStatusPlanejamento
             rPlanInsumo.ConsultarPlanInsumoDeVinculoDeContrato(empresa, contrato)
             listaPlanInsumo = rPlanInsumo.GetToList(Of Repositorio.PlanInsumoInfo)()
             listaPlanInsumo = (From x In listaPlanInsumo
-                               Where x.AtInat_pi = Sistema.SimNao.Sim).ToList()
+                               Where x.AtInat_pi = Comp.enumSimNao.Sim).ToList()
             AtivarInativarInsumoPlanejamentoPorLista(listaPlanInsumo, usuario)
         Catch ex As Exception
             Throw
@@ -1266,7 +1266,7 @@ Public Class GerControleStatusPlanejamento
             Dim rsPLInsumo As DAL.BusinessEntity = gerPlan.BuscarPlanInsumoPorChavePLConcatenada(chavesPLAlteradas)
             listaPlanInsumo = rsPLInsumo.GetToList(Of Repositorio.PlanInsumoInfo)()
             listaPlanInsumo = (From x In listaPlanInsumo
-                               Where x.AtInat_pi = Sistema.SimNao.Sim).ToList()
+                               Where x.AtInat_pi = Comp.enumSimNao.Sim).ToList()
             AtivarInativarInsumoPlanejamentoPorLista(listaPlanInsumo, usuario, True)
         Catch ex As Exception
             Throw
@@ -1281,7 +1281,7 @@ Public Class GerControleStatusPlanejamento
             Dim rsPLInsumo As DAL.BusinessEntity = gerPlan.BuscarPlanInsumoPorChavePLConcatenada(chavesPLAlteradas)
             listaPlanInsumo = rsPLInsumo.GetToList(Of Repositorio.PlanInsumoInfo)()
             listaPlanInsumo = (From x In listaPlanInsumo
-                               Where x.AtInat_pi = Sistema.SimNao.Sim).ToList()
+                               Where x.AtInat_pi = Comp.enumSimNao.Sim).ToList()
             AtivarInativarInsumoPlanejamentoPorLista(listaPlanInsumo, usuario)
         Catch ex As Exception
             Throw
@@ -1302,7 +1302,7 @@ Public Class GerControleStatusPlanejamento
                                                                                              Select CStr(vinculo.Empresa & "|" & vinculo.Obra & "|" & vinculo.Produto & "|" & vinculo.Contrato & "|" & vinculo.Item & "|" & vinculo.Servico & "|" & vinculo.Insumo).Trim()).ToList().ToArray()))
             listaPlanInsumo = rsPLInsumo.GetToList(Of Repositorio.PlanInsumoInfo)()
             listaPlanInsumo = (From x In listaPlanInsumo
-                               Where x.AtInat_pi = Sistema.SimNao.Sim).ToList()
+                               Where x.AtInat_pi = Comp.enumSimNao.Sim).ToList()
             AtivarInativarInsumoPlanejamentoPorLista(listaPlanInsumo, usuario)
         Catch ex As Exception
             Throw

@@ -230,8 +230,8 @@ Partial Public Class GerFechamentoMes
     ''' </summary>
     Private Sub CarregarMesesDistribTransfSaldoSI(ByVal dadosObra As DadosObraFecharMes)
         Try
-            If dadosObra.infoVoltaAutomatico.AcaoSaldoSI_va = AcaoSaldoSIVoltaAuto.TransfIgual Or
-               dadosObra.infoVoltaAutomatico.AcaoSaldoSI_va = AcaoSaldoSIVoltaAuto.DistribAuto Then
+            If dadosObra.infoVoltaAutomatico.AcaoSaldoSI_va = EnumeradoresFech.EnumSiSaldo.transLinear Or
+               dadosObra.infoVoltaAutomatico.AcaoSaldoSI_va = EnumeradoresFech.EnumSiSaldo.transProporcional Then
 
                 Dim mesInicioTransf As Date = CDate(dadosObra.DataInicio.ToString("MM/yyyy"))
                 Dim mesFimTransf As Date = CDate(dadosObra.DataFim.ToString("MM/yyyy"))
@@ -248,19 +248,19 @@ Partial Public Class GerFechamentoMes
                 ' FimExercicio ends in December of the current calendar year, not of the closing
                 ' year. LimiteObra, and any value not listed, ends at the project's final month.
                 Select Case dadosObra.infoVoltaAutomatico.PeriodoTransfSaldoSI_va
-                    Case PeriodoTransfSaldoSIVoltaAuto.Trimestre
+                    Case EnumeradoresFech.EnumPeriodoTransf.proxTresMeses
                         mesFimTransf = ultimoMesFechado.AddMonths(3)
                         mesFimTransf = CDate(mesFimTransf.ToString("MM/yyyy"))
 
-                    Case PeriodoTransfSaldoSIVoltaAuto.Semestre
+                    Case EnumeradoresFech.EnumPeriodoTransf.proxSeisMeses
                         mesFimTransf = ultimoMesFechado.AddMonths(6)
                         mesFimTransf = CDate(mesFimTransf.ToString("MM/yyyy"))
 
-                    Case PeriodoTransfSaldoSIVoltaAuto.FimExercicio
+                    Case EnumeradoresFech.EnumPeriodoTransf.ateUltimoMesAnoCorrente
                         mesFimTransf = New Date(Date.Now.Year, 12, 1)
                         mesFimTransf = CDate(mesFimTransf.ToString("MM/yyyy"))
 
-                    Case PeriodoTransfSaldoSIVoltaAuto.LimiteObra
+                    Case EnumeradoresFech.EnumPeriodoTransf.ateUltimoMesObra
                         mesFimTransf = mesFimTransf
 
                 End Select

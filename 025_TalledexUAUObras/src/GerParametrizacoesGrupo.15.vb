@@ -310,7 +310,7 @@ Partial Public Class GerParametrizacoesGrupo
                 ' A null or empty list means no link is known yet, so the insert goes ahead.
                 If listaCampanhas Is Nothing OrElse Not listaCampanhas.Any() Then
                     inserirCampanha = True
-                ElseIf listaCampanhas.FirstOrDefault(Function(f) f.NumCampanhaDesconto_cde = configVendasGrupoDeEmpresa.NumCampanhaDesconto_cvge) Is Nothing Then
+                ElseIf listaCampanhas.FirstOrDefault(Function(f) f.NumCd_cde = configVendasGrupoDeEmpresa.NumCampanhaDesconto_cvge) Is Nothing Then
                     inserirCampanha = True
                 Else
                     inserirCampanha = False

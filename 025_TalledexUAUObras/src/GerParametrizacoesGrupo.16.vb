@@ -209,7 +209,7 @@ Partial Public Class GerParametrizacoesGrupo
     ''' </summary>
     Public Function GerarModeloEstruturaPadraoExcel(caminho As String, nomesTabelas As String, dados As String, comentarios As List(Of String)) As Comp.ResultadoExecucao
         Dim arquivoExcel As New ArquivoExcel
-        Dim planilhas As New List(Of Planilha)
+        Dim planilhas As New List(Of Talledex.UAU.Comp.Utilitarios.Excel.Planilha)
         Dim listaDados As New List(Of String)
         Dim listaAuxColunas As New List(Of String)
 

@@ -317,12 +317,12 @@ Partial Public Class GerParametrizacoesGrupo
         Try
 
             Return (From dr In ConsultarInsumosPlanejamentoPadrao(numPlanPadrao).GetDataSet.Tables(0)
-                    Select New InsumoPlanPadrao With {.numPlan = dr.Item("NumPpl_pi"),
-                             .produto = produto,
-                             .contrato = contrato,
-                             .item = dr.Item("Item_pi"),
-                             .serv = dr.Item("Serv_pi"),
-                             .insumo = dr.Item("CodIns_pi")
+                    Select New InsumoPlanPadrao With {.NumPpl_pi = dr.Item("NumPpl_pi"),
+                             .Prod_pi = produto,
+                             .Contrato_pi = contrato,
+                             .Item_pi = dr.Item("Item_pi"),
+                             .Serv_pi = dr.Item("Serv_pi"),
+                             .CodIns_pi = dr.Item("CodIns_pi")
                             }).ToList
 
         Catch ex As Exception
@@ -447,7 +447,7 @@ Partial Public Class GerParametrizacoesGrupo
     ''' </summary>
     Public Sub AtualizarCalculoListaControleFisico()
         Dim repControleFisico As New GerControleFisicoOrcamento
-        Dim ctrFis As ControleFisico
+        Dim ctrFis As Repositorio.ControleFisicoOrcamentoInfo
 
         Try
 

@@ -272,7 +272,7 @@ Partial Public Class GerParametrizacoesGrupo
                 ' This test does not depend on the current item, so either every item gets a plan
                 ' insumo insert or none does.
                 If (From plan In listaDadosInsumosPlan
-                    Where plan.Obra_pli = obra.Cod_obr).Count = 0 Then
+                    Where plan.Obra_pi = obra.Cod_obr).Count = 0 Then
 
                     comandos.AdicionarComando(manutGerPlanejamento.MontarInsertPlanInsumo(obra.Empresa_obr,
                                                                                           obra.Cod_obr,

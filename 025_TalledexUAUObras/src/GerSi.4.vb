@@ -323,12 +323,12 @@ Partial Public Class GerSi
                Dim findPl As Boolean
 
                If Not IsNothing(_fechamentosMeses) Then
-                   ' The cached list is matched only on company, project and VoltaFechada = 1,
+                   ' The cached list is matched only on company, project and a closed Status_vo,
                    ' without comparing the month, while the database call below is given the
                    ' month.
-                   findPl = _fechamentosMeses.FindIndex(Function(e) e.Empresa = transacao.EmpTransF_ins AndAlso
-                                                                   e.Obra = transacao.ObraTransF_ins AndAlso
-                                                                   e.VoltaFechada = 1) <> -1
+                   findPl = _fechamentosMeses.FindIndex(Function(e) e.Empresa_vo = transacao.EmpTransF_ins AndAlso
+                                                                   e.Obra_vo = transacao.ObraTransF_ins AndAlso
+                                                                   e.Status_vo = True) <> -1
                Else
                    findPl = New GerVolta().VerificarRealizouFechamento(transacao.EmpTransF_ins, transacao.ObraTransF_ins, Mes)
                End If

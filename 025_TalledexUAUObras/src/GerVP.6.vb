@@ -47,7 +47,7 @@ Partial Public Class GerVP
                 ' If the target month is already closed, nothing is created there. The original
                 ' row is deleted and its month reduced by qtde, and the method returns before any
                 ' insert or transfer.
-                If oVolta.RealizouFechamento(GerVolta.TipoVolta.IncluirNoProximoMes, CShort(RsVin.Fields("Empresa_PV").Value), CStr(RsVin.Fields("Obra_PV").Value), mes, True) Then
+                If oVolta.RealizouFechamento(UAU.Comp.GerVolta.TipoVolta.Mes, CShort(RsVin.Fields("Empresa_PV").Value), CStr(RsVin.Fields("Obra_PV").Value), mes, True) Then
 
                     MontaDeleteVP(CDate(RsVin.Fields("Mes_pv").Value), CInt(RsVin.Fields("Prod_pv").Value),
                                   CInt(RsVin.Fields("Contrato_pv").Value),

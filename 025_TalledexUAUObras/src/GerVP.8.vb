@@ -324,7 +324,7 @@ Partial Public Class GerVP
                     End If
 
                     ' Otherwise the target is the first candidate month that has not been closed.
-                    If Not gerVolta.RealizouFechamento(Talledex.UAU.Comp.GerVolta.TipoVolta.Fechamento, empresa, obra, mesSubsequenteAux, True) Then
+                    If Not gerVolta.RealizouFechamento(Talledex.UAU.Comp.GerVolta.TipoVolta.Mes, empresa, obra, mesSubsequenteAux, True) Then
                         Exit Do
                     End If
                 Loop

@@ -96,14 +96,14 @@ Partial Public Class GerValidacoesProcessoPagamento
                                 If Not numeroContrato = 0 Then
                                     ' The contract month is compared as "MM/yyyy" text, so it must
                                     ' match that form to count as linked.
-                                    If listaContratoPl.Count <> 0 AndAlso listaContratoPl.Where(Function(w) (w.Empresa_CtrPl = oitemproc_si.Empresa_itsi) _
-                                                                                         AndAlso (w.Obra_CtrPl = oitemproc_si.Obra_itsi) _
-                                                                                         AndAlso (w.Contrato_CtrPl = oitemproc_si.Contrato_itsi) _
+                                    If listaContratoPl.Count <> 0 AndAlso listaContratoPl.Where(Function(w) (w.Empresa_ContPl = oitemproc_si.Empresa_itsi) _
+                                                                                         AndAlso (w.Obra_ContPl = oitemproc_si.Obra_itsi) _
+                                                                                         AndAlso (w.Contrato_ContPl = oitemproc_si.Contrato_itsi) _
                                                                                          AndAlso (w.PlMes_CtrPl = CDate(oitemproc_si.PLMes_itsi).ToString("MM/yyyy")) _
-                                                                                         AndAlso (w.Composicao_CtrPl = oitemproc_si.Comp_itsi) _
-                                                                                         AndAlso (w.Item_CtrPl = oitemproc_si.Item_itsi) _
-                                                                                         AndAlso (w.Produto_CtrPl = oitemproc_si.Prod_itsi) _
-                                                                                         AndAlso (w.InsumoPl_CtrPl = oitemproc_si.InsumoPL_itsi)).Count = 0 Then
+                                                                                         AndAlso (w.Serv_ContPl = oitemproc_si.Comp_itsi) _
+                                                                                         AndAlso (w.Item_ContPl = oitemproc_si.Item_itsi) _
+                                                                                         AndAlso (w.Produto_ContPl = oitemproc_si.Prod_itsi) _
+                                                                                         AndAlso (w.Ins_ContPl = oitemproc_si.InsumoPL_itsi)).Count = 0 Then
                                         resultado.AddMensagem(String.Format("O vínculo PL informado não está vinculado no contrato {0}{1}.",
                                                                             Environment.NewLine, xLocal))
                                         resultado.Sucesso = False
@@ -283,7 +283,7 @@ Partial Public Class GerValidacoesProcessoPagamento
                                                              AndAlso (w.Item_AdSi = oItemProc_AdSi.Item_AdSi) _
                                                              AndAlso (w.ItemCont_AdSi = oItemProc_AdSi.ItemCont_AdSi) _
                                                              AndAlso (w.Contrato_AdSi = oItemProc_AdSi.Contrato_AdSi) _
-                                                             AndAlso (w.ContratoCod_AdSi = oItemProc_AdSi.ContratoCod_AdSi) _
+                                                             AndAlso (w.NumContrato_AdSi = oItemProc_AdSi.NumContrato_AdSi) _
                                                              AndAlso (w.Prod_AdSi = oItemProc_AdSi.Prod_AdSi) _
                                                              AndAlso (w.Comp_AdSi = oItemProc_AdSi.Comp_AdSi) _
                                                              AndAlso (w.InsumoPL_AdSi = oItemProc_AdSi.InsumoPL_AdSi) _

@@ -41,6 +41,14 @@ Partial Public Class GeracaoComposicaoReal
         Public Property ValorBruto As Double
         Public Property TotalDesconto As Double
         Public Property TotalAcrescimo As Double
+        ''' <summary>
+        ''' NumProcesso as text, the form in which ProcessosVinculados lists process numbers.
+        ''' </summary>
+        Public ReadOnly Property ProcessoFormatado As String
+            Get
+                Return NumProcesso.ToString()
+            End Get
+        End Property
     End Structure
 
     Private Structure DadosValorVinculoProcessoVinculado

@@ -91,11 +91,11 @@ Partial Public Class GeracaoComposicaoReal
                 valorDaSIVinculada = (From sipend In listaSiPend Where _
                                   sipend.Empresa_si = compins.Empresa_cins And _
                                   sipend.Obra_si = compins.Obra_cins And _
-                                  sipend.Produto_si = compins.Prod_cins And _
+                                  sipend.Prod_si = compins.Prod_cins And _
                                   sipend.Contrato_si = compins.Contrato_cins And _
                                   sipend.Item_si = compins.Item_cins And _
-                                  sipend.Servico_si = compins.Comp_cins And _
-                                  sipend.Insumo_si = compins.Ins_cins).Sum(Function(y) y.Preco_si)
+                                  sipend.Comp_si = compins.Comp_cins And _
+                                  sipend.Ins_si = compins.Ins_cins).Sum(Function(y) y.Preco_si)
 
                 dadosServico = New PlanServInfo
 
@@ -222,14 +222,14 @@ Partial Public Class GeracaoComposicaoReal
         Try
             ' All eight keys must match, including the exact month. FindIndex returns -1 when
             ' nothing matches.
-            Return _listaDadosInsumo.FindIndex(Function(i) i.Empresa = empresa AndAlso
-                                                                    i.Obra = obra AndAlso
-                                                                    i.Produto = produto AndAlso
-                                                                    i.Contrato = contrato AndAlso
-                                                                    i.Item = item AndAlso
-                                                                    i.Servico = servico AndAlso
-                                                                    i.Insumo = insumo AndAlso
-                                                                    i.Mes = mes) <> -1
+            Return _listaDadosInsumo.FindIndex(Function(i) i.Compins.Empresa_cins = empresa AndAlso
+                                                                    i.Compins.Obra_cins = obra AndAlso
+                                                                    i.Compins.Prod_cins = produto AndAlso
+                                                                    i.Compins.Contrato_cins = contrato AndAlso
+                                                                    i.Compins.Item_cins = item AndAlso
+                                                                    i.Compins.Comp_cins = servico AndAlso
+                                                                    i.Compins.Ins_cins = insumo AndAlso
+                                                                    i.Compins.Mes_cins = mes) <> -1
         Catch
             Throw
         End Try
@@ -358,15 +358,15 @@ Partial Public Class GeracaoComposicaoReal
     Private Function RetornarValorLiquidoDosProcessosVinculados(item As AprovacaoRealizada, mes As Date) As Double
         Try
             Dim listaProcessoVinculado = (From i In _listaVincProcVinculados _
-                                   Where i.ProcessoPrincipal = item.NumProcesso And
+                                   Where i.NumProcessoPai = item.NumProcesso And
                                    i.Empresa = item.Empresa And
                                    i.Obra = item.Obra And
                                    i.Produto = item.Produto And
                                    i.Contrato = item.Contrato And
-                                   i.Item = item.Item And
-                                   i.Servico = item.Servico And
-                                   i.Insumo = item.InsumoPL And
-                                   i.Mes = mes).ToList
+                                   i.ItemPL = item.Item And
+                                   i.servicoPL = item.Servico And
+                                   i.InsumoPL = item.InsumoPL And
+                                   i.MesPL = mes).ToList
 
             'Busca o valor total vinculado da SI aprovada em estoque
             Return listaProcessoVinculado.Sum(Function(v) v.Valor)
@@ -497,12 +497,12 @@ Partial Public Class GeracaoComposicaoReal
                 listaSaida = (From i In _listaSaidaInsumoPlanejado _
                                   Where i.Empresa = item.Empresa And
                                   i.Obra = item.Obra And
-                                  i.Produto = item.Produto And
-                                  i.Contrato = item.Contrato And
-                                  i.Item = item.Item And
-                                  i.Servico = item.Servico And
-                                  i.Insumo = item.InsumoPL And
-                                  i.Mes = mes).ToList
+                                  i.ProdutoPL = item.Produto And
+                                  i.ContratoPL = item.Contrato And
+                                  i.ItemPL = item.Item And
+                                  i.ServicoPL = item.Servico And
+                                  i.InsumoPL = item.InsumoPL And
+                                  i.MesPL = mes).ToList
             End If
             Return listaSaida
         Catch

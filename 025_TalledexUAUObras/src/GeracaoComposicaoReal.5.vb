@@ -12,7 +12,7 @@ Partial Public Class GeracaoComposicaoReal
         Try
             Dim listaProc As List(Of DadosAcrescDesconto) = _listaAcrescDescProcesso.Where(Function(d) d.Empresa = empresa AndAlso
                                                                                                d.Obra = obra AndAlso
-                                                                                               d.NumeroProcesso = processo).ToList
+                                                                                               d.NumProcesso = processo).ToList
 
             ' If no entry matches, FirstOrDefault returns Nothing and reading its fields throws
             ' NullReferenceException, so every process queried must already be in the list. Item1

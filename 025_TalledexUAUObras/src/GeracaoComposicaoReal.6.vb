@@ -342,19 +342,17 @@ Partial Public Class GeracaoComposicaoReal
             Me._listaSaidaInsumoPlanejado =
                 (From item In _SiSaida.GetDataSet().Tables(0)
                  Select New SaidaParaInsumoPlanejado() With {
-                         .Empresa = item("Empresa_Sp"),
-                         .Obra = item("Obra_Sp"),
-                         .NumProcesso = item("NumProc_sp"),
-                         .TipoDoc = item("TipoDoc_sp"),
-                         .ModeloContrato = item("modelocontrato_sp"),
-                         .ValorNF = item("ValorNF_sp"),
-                         .Item = item("Item_sp"),
-                         .Contrato = item("Contrato_sp"),
-                         .Produto = item("Prod_sp"),
-                         .PLServico = item("CodServ_sp"),
-                         .PLInsumo = item("CodIns_sp"),
-                         .PlanoContas = item("PlanoContas_nf"),
-                         .AgruparCN = item("AgCtrNeg_pl")
+                         .Empresa = empresa,
+                         .Obra = obra,
+                         .NumProcesso = item("NumProc_tmp"),
+                         .MesPL = mesFechamento,
+                         .InsumoPL = item("Ins_tmp"),
+                         .ContratoPL = item("Contrato_tmp"),
+                         .ProdutoPL = item("Prod_tmp"),
+                         .ServicoPL = item("Comp_tmp"),
+                         .ItemPL = item("Item_tmp"),
+                         .QtdeSai = item("QtdeSai"),
+                         .TotUnitSai = item("TotUnitSai")
                          }).ToList
 
         Catch ex As Exception

@@ -498,7 +498,7 @@ Partial Public Class GeracaoComposicaoReal
 
         Try
 
-            Return _listaProcessos.FindAll(Function(x) x.Empresa = empresa AndAlso x.Obra = obra AndAlso x.Processo = processo).Sum(Function(y) y.ValorBruto)
+            Return _listaProcessos.FindAll(Function(x) x.Empresa = empresa AndAlso x.Obra = obra AndAlso x.NumProcesso = processo).Sum(Function(y) y.ValorBruto)
 
         Catch ex As Exception
 

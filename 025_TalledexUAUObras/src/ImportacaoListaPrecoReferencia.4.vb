@@ -78,10 +78,10 @@ Partial Public Class ImportacaoListaPrecoReferencia
             ' items. The filter stays set on the recordset after this returns.
             itens.Filter = "Fornecedor = NULL OR Fornecedor = ''"
             Return (From row In MetodosGerais.ConverterRecordSetToDataSet(itens).Tables(0).AsEnumerable()
-                    Select New ItensListaPrecoReferenciaInfo With {.CodIns_Ilp = Trim(row("Item")),
-                                                                   .UsrAlt_ilp = usuario,
+                    Select New ItensListaPrecoReferenciaInfo With {.CodIns_ilpr = Trim(row("Item")),
+                                                                   .UsrAlt_ilpr = usuario,
                                                                    .Data_ilp = Format(Now, "dd/MM/yyyy hh:mm:ss"),
-                                                                   .Observacao_ilp = If(IsDBNull(row("Observacao")), "", MetodosGerais.TrocarCaracteresEspeciais(Trim(row("Observacao"))))}).ToList()
+                                                                   .Observacao_ilpr = If(IsDBNull(row("Observacao")), "", MetodosGerais.TrocarCaracteresEspeciais(Trim(row("Observacao"))))}).ToList()
         Catch ex As Exception
             Throw
         End Try

@@ -93,7 +93,7 @@ Partial Public Class ImportacaoListaPrecoReferencia
                 ' Appending "" turns a Null cell into an empty string, so the checks receive a
                 ' string.
                 codigoListaUAU = lista.Fields("CodigoListaUAU").Value & ""
-                If Not CampoValido(codigoListaUAU, Comp.Enumeradores.TipoDoCampo.DomInteiro, 0, True, True, "") Then
+                If Not CampoValido(codigoListaUAU, Comp.Enumeradores.TipoDoCampo.Numerico, 0, True, True, "") Then
                     erros.AppendLine($"{identacao}O campo 'CodigoListaUAU' deve estar preenchido no padrão correto. Deve ser numérico.")
                 ElseIf Trim(codigoListaUAU) <> "" Then
                     If Not ValidarCodigo(codigoListaUAU, False, "", True).Sucesso Then
@@ -142,7 +142,7 @@ Partial Public Class ImportacaoListaPrecoReferencia
                 End If
 
                 numeroLista = lista.Fields("NumeroLista").Value & ""
-                If Not CampoValido(numeroLista, Comp.Enumeradores.TipoDoCampo.DomInteiro, 0, False, False, "") Then
+                If Not CampoValido(numeroLista, Comp.Enumeradores.TipoDoCampo.Numerico, 0, False, False, "") Then
                     erros.AppendLine($"{identacao}O campo 'NumeroLista' deve estar preenchido e no padrão correto. Deve ser numérico.")
                 ElseIf Not ValidarCodigo(numeroLista, False, "", True).Sucesso Then
                     erros.AppendLine($"{identacao}O campo 'NumeroLista' não deve conter espaços e/ou caracteres especiais (*, %, ', ª).")
@@ -162,38 +162,38 @@ Partial Public Class ImportacaoListaPrecoReferencia
                     listasDuplicadas.Filter = ""
                 End If
 
-                If Not CampoValido(lista.Fields("DescricaoLista").Value & "", Comp.Enumeradores.TipoDoCampo.DomString, 500, False, False, "") Then
+                If Not CampoValido(lista.Fields("DescricaoLista").Value & "", Comp.Enumeradores.TipoDoCampo.Texto, 500, False, False, "") Then
                     erros.AppendLine($"{identacao}O campo 'DescricaoLista' deve estar preenchido e no padrão correto. Deve ter no máximo 500 caracteres.")
                 End If
 
                 dataValidade = lista.Fields("DataValidade").Value() & ""
-                If Not CampoValido(dataValidade, Comp.Enumeradores.TipoDoCampo.DomData, 0, False, False, "") Then
+                If Not CampoValido(dataValidade, Comp.Enumeradores.TipoDoCampo.Data, 0, False, False, "") Then
                     erros.AppendLine($"{identacao}O campo 'dataValidade' deve estar preenchido e no padrão correto. Deve estar no formato dd/mm/aaaa e não deve ser inferior a data atual.")
                 ElseIf CDate(dataValidade) < Now Then
                     erros.AppendLine($"{identacao}O valor '{dataValidade}' do campo 'dataValidade' não deve ser inferior a data atual.")
                 End If
 
-                If Not CampoValido(lista.Fields("CondicoesPagamento").Value & "", Comp.Enumeradores.TipoDoCampo.DomString, 500, True, True, "") Then
+                If Not CampoValido(lista.Fields("CondicoesPagamento").Value & "", Comp.Enumeradores.TipoDoCampo.Texto, 500, True, True, "") Then
                     erros.AppendLine($"{identacao}O campo 'CondicoesPagamento' deve estar preenchido no padrão correto. Deve ter no máximo 500 caracteres.")
                 End If
 
                 tipoLista = lista.Fields("Tipo").Value & ""
-                If Not CampoValido(tipoLista, Comp.Enumeradores.TipoDoCampo.DomString, 1, False, False, "01") Then
+                If Not CampoValido(tipoLista, Comp.Enumeradores.TipoDoCampo.Texto, 1, False, False, "01") Then
                     erros.AppendLine($"{identacao}O campo 'Tipo' deve estar preenchido e no padrão correto. Deve ter valor 0 ou 1. Sendo 0 (básica) ou 1 (Acordo corporativo).")
                     ' This clears aprovar so the status 3 rule below is skipped when tipoLista
                     ' cannot be trusted.
                     aprovar = False
                 ElseIf CDbl(tipoLista) = 1 Then
-                    If Not CampoValido(lista.Fields("Objeto").Value & "", Comp.Enumeradores.TipoDoCampo.DomString, 150, False, False, "") Then
+                    If Not CampoValido(lista.Fields("Objeto").Value & "", Comp.Enumeradores.TipoDoCampo.Texto, 150, False, False, "") Then
                         erros.AppendLine($"{identacao}O campo 'Objeto' deve estar preenchido no padrão correto. Deve ter no máximo 150 caracteres.")
                     End If
 
-                    If Not CampoValido(lista.Fields("DiasParaPagamento").Value & "", Comp.Enumeradores.TipoDoCampo.DomInteiro, 0, False, False, "") Then
+                    If Not CampoValido(lista.Fields("DiasParaPagamento").Value & "", Comp.Enumeradores.TipoDoCampo.Numerico, 0, False, False, "") Then
                         erros.AppendLine($"{identacao}O campo 'DiasParaPagamento' deve estar preenchido no padrão correto. Deve ser númerico positivo.")
                     End If
 
                     servicoFrete = lista.Fields("ServicoFrete").Value & ""
-                    If Not CampoValido(servicoFrete, Comp.Enumeradores.TipoDoCampo.DomString, 10, True, True, "") Then
+                    If Not CampoValido(servicoFrete, Comp.Enumeradores.TipoDoCampo.Texto, 10, True, True, "") Then
                         erros.AppendLine($"{identacao}O campo 'ServicoFrete' deve estar preenchido no padrão correto. Deve ter no máximo 10 caracteres.")
                     ElseIf Not ValidarCodigo(servicoFrete, False, "", False).Sucesso Then
                         erros.AppendLine($"{identacao}O campo 'ServicoFrete' não deve conter espaços e/ou caracteres especiais (*, %, ', ª).")
@@ -209,7 +209,7 @@ Partial Public Class ImportacaoListaPrecoReferencia
                     End If
 
                     uf = lista.Fields("UF").Value & ""
-                    If Not CampoValido(uf, Comp.Enumeradores.TipoDoCampo.DomString, 5, False, False, "") Then
+                    If Not CampoValido(uf, Comp.Enumeradores.TipoDoCampo.Texto, 5, False, False, "") Then
                         erros.AppendLine($"{identacao}O campo 'UF' deve estar preenchido e no padrão correto. Deve ter no máximo 5 caracteres.")
                     ElseIf Not ValidarCodigo(uf, False, "", True).Sucesso Then
                         erros.AppendLine($"{identacao}O campo 'UF' não deve conter espaços e/ou caracteres especiais (*, %, ', ª).")
@@ -217,15 +217,15 @@ Partial Public Class ImportacaoListaPrecoReferencia
                         erros.AppendLine($"{identacao}O valor '{uf}' do campo 'Uf' não está cadastrado no sistema ou não está ativo. O código UF deve estar vinculado a nação. Verifique.")
                     End If
 
-                    If Not CampoValido(lista.Fields("ControlarEstoque").Value & "", Comp.Enumeradores.TipoDoCampo.DomString, 1, False, False, "01") Then
+                    If Not CampoValido(lista.Fields("ControlarEstoque").Value & "", Comp.Enumeradores.TipoDoCampo.Texto, 1, False, False, "01") Then
                         erros.AppendLine($"{identacao}O campo 'ControlarEstoque' deve estar preenchido e no padrão correto. Deve ter valor 0 ou 1. Sendo 0 (não) ou 1 (sim).")
                     End If
 
-                    If Not CampoValido(lista.Fields("AcompanharEntrega").Value & "", Comp.Enumeradores.TipoDoCampo.DomString, 1, False, False, "01") Then
+                    If Not CampoValido(lista.Fields("AcompanharEntrega").Value & "", Comp.Enumeradores.TipoDoCampo.Texto, 1, False, False, "01") Then
                         erros.AppendLine($"{identacao}O campo 'AcompanharEntrega' deve estar preenchido e no padrão correto. Deve ter valor 0 ou 1. Sendo 0 (não) ou 1 (sim).")
                     End If
 
-                    If Not CampoValido(lista.Fields("AtualizarPrecoMeta").Value & "", Comp.Enumeradores.TipoDoCampo.DomString, 1, False, False, "01") Then
+                    If Not CampoValido(lista.Fields("AtualizarPrecoMeta").Value & "", Comp.Enumeradores.TipoDoCampo.Texto, 1, False, False, "01") Then
                         erros.AppendLine($"{identacao}O campo 'AtualizarPrecoMeta' deve estar preenchido e no padrão correto. Deve ter valor 0 ou 1. Sendo 0 (não) ou 1 (sim).")
                     End If
                 End If
@@ -240,7 +240,7 @@ Partial Public Class ImportacaoListaPrecoReferencia
                 End If
 
                 status = Trim(lista.Fields("Status").Value & "")
-                If Not CampoValido(status, Comp.Enumeradores.TipoDoCampo.DomString, 1, False, False, "0123") Then
+                If Not CampoValido(status, Comp.Enumeradores.TipoDoCampo.Texto, 1, False, False, "0123") Then
                     erros.AppendLine($"{identacao}O campo 'Status' deve estar preenchido e no padrão correto. Deve ter o valor 0 (Em aberto), 1 (Em análise), 2 (Aprovada) ou 3 (Migrado).")
                 ElseIf validaDisableComponents = False Then
                     If consultaListaPrecoRef AndAlso listaPreco.RowCount <> 0 AndAlso listaPreco.Status_lpr <> CDbl(status) Then

@@ -244,19 +244,19 @@ Partial Public Class MedicaoContrato
 
                 ' The readjustment date depends only on these five values, so it is computed once
                 ' per key and reused by both calculation methods of this instance.
-                Dim chaveDatasReaj As String = $"INÍCIO:{planoIndex(0).Data_pidx_0.ToString("d")}|VENCIMENTO:{strData}|FREQUÊNCIA:{strFreq}|EMPRESA:{empresa.ToString()}|OBRA:{obra}"
+                Dim chaveDatasReaj As String = $"INÍCIO:{planoIndex(0).Data_pidx.ToString("d")}|VENCIMENTO:{strData}|FREQUÊNCIA:{strFreq}|EMPRESA:{empresa.ToString()}|OBRA:{obra}"
                 If (_datasDeReajuste.ContainsKey(chaveDatasReaj)) Then
                     strFinalPeriodo = _datasDeReajuste(chaveDatasReaj)
                 Else
-                    strFinalPeriodo = calcParcela.DataDeReajuste(CDate(planoIndex(0).Data_pidx_0), CDate(strData), strFreq, False, empresa, obra)
+                    strFinalPeriodo = calcParcela.DataDeReajuste(CDate(planoIndex(0).Data_pidx), CDate(strData), strFreq, False, empresa, obra)
                     _datasDeReajuste.Add(chaveDatasReaj, strFinalPeriodo)
                 End If
 
                 ' Only the first index row supplies the base date, the index and its type. The
                 ' full list goes into planoIndexParcela.
-                idxReaj = planoIndex(0).IdxReaj_pidx_1
-                tipoIdx = planoIndex(0).Tipo_idx_2
-                valor = ObterValorAtualVetor(strFinalPeriodo, Date.Now, planoIndex(0).Data_pidx_0, idxReaj, tipoIdx, ValorIndiceReajuste, 0, intRetro, planoIndexParcela)
+                idxReaj = planoIndex(0).IdxReaj_pidx
+                tipoIdx = planoIndex(0).Tipo_idx
+                valor = ObterValorAtualVetor(strFinalPeriodo, Date.Now, planoIndex(0).Data_pidx, idxReaj, tipoIdx, ValorIndiceReajuste, 0, intRetro, planoIndexParcela)
                 ' The item's readjustment is its measured subtotal times the rate, rounded to
                 ' cents with halves away from zero. For example, 1000.00 × 0.05 gives 50.00.
                 total = Talledex.UAU.Comp.MetodosGerais.Round(item.subTotal * valor, 2, MidpointRounding.AwayFromZero)
@@ -372,18 +372,18 @@ Partial Public Class MedicaoContrato
                         calcParcela = ambienteCalc.GetNewRotinasCalculoParcelas
                     End If
 
-                    Dim chaveDatasReaj As String = $"INÍCIO:{planoIndex(0).Data_pidx_0.ToString("d")}|VENCIMENTO:{strData}|FREQUÊNCIA:{strFreq}|EMPRESA:{empresa.ToString()}|OBRA:{obra}"
+                    Dim chaveDatasReaj As String = $"INÍCIO:{planoIndex(0).Data_pidx.ToString("d")}|VENCIMENTO:{strData}|FREQUÊNCIA:{strFreq}|EMPRESA:{empresa.ToString()}|OBRA:{obra}"
                     If (_datasDeReajuste.ContainsKey(chaveDatasReaj)) Then
                         strFinalPeriodo = _datasDeReajuste(chaveDatasReaj)
                     Else
-                        strFinalPeriodo = calcParcela.DataDeReajuste(CDate(planoIndex(0).Data_pidx_0), CDate(strData), strFreq, False, empresa, obra)
+                        strFinalPeriodo = calcParcela.DataDeReajuste(CDate(planoIndex(0).Data_pidx), CDate(strData), strFreq, False, empresa, obra)
                         _datasDeReajuste.Add(chaveDatasReaj, strFinalPeriodo)
                     End If
 
-                    Dim idxReaj As String = planoIndex(0).IdxReaj_pidx_1
-                    Dim tipoIdx As Integer = planoIndex(0).Tipo_idx_2
+                    Dim idxReaj As String = planoIndex(0).IdxReaj_pidx
+                    Dim tipoIdx As Integer = planoIndex(0).Tipo_idx
 
-                    valor = ObterValorAtualVetor(strFinalPeriodo, Date.Now, planoIndex(0).Data_pidx_0, idxReaj, tipoIdx, ValorIndiceReajuste, 0, intRetro, planoIndexParcela)
+                    valor = ObterValorAtualVetor(strFinalPeriodo, Date.Now, planoIndex(0).Data_pidx, idxReaj, tipoIdx, ValorIndiceReajuste, 0, intRetro, planoIndexParcela)
                     ' For example, a balance of 1000.00 with a rate of 0.05 becomes 1050.00.
                     dblSaldo += Talledex.UAU.Comp.MetodosGerais.Round(dblSaldo * valor, 2, MidpointRounding.AwayFromZero)
 

@@ -171,8 +171,8 @@ Partial Public Class ProjecaoSI
                                                                                               x.Prod_Cins = insumo.Prod_inspl And
                                                                                               x.Contrato_Cins = insumo.Contrato_inspl And
                                                                                               x.Item_Cins = insumo.Item_inspl And
-                                                                                              x.Servi_Cins = insumo.Servico_inspl And
-                                                                                              x.Insumo_cins = insumo.Insumo_inspl And
+                                                                                              x.Comp_cins = insumo.Servico_inspl And
+                                                                                              x.Ins_cins = insumo.Insumo_inspl And
                                                                                               x.Mes_cins = insumo.Mes_inspl)
 
 

@@ -321,7 +321,7 @@ Partial Public Class TransferenciaCustoPedidos
 
                     ' A link counts as covered when any plan row has its InsVinc as origin input.
                     ' Obra, item and service are not compared here.
-                    If _listaPlanTransfCusto.Where(Function(x) x.InsumoPlanejamentoOrigem = vinculo.InsVinc_pedsi).Count = 0 Then
+                    If _listaPlanTransfCusto.Where(Function(x) x.InsumoOrigem = vinculo.InsVinc_pedsi).Count = 0 Then
                         msgVinculosNaoInformados = msgVinculosNaoInformados & str
                     Else
                         msgVinculosInformados = msgVinculosInformados & str

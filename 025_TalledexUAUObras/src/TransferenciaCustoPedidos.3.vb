@@ -39,13 +39,13 @@ Partial Public Class TransferenciaCustoPedidos
                 listaCotacoes = Split(listaCotacoesTemp, ",").ToList()
                 listaCotacoes = listaCotacoes.Distinct().ToList()
                 For Each cotacao In listaCotacoes
-                    For Each tranporte In (From trans In _listaTranspSI Where trans.Cot_TransSi = Int32.Parse(cotacao)).ToList()
+                    For Each tranporte In (From trans In _listaTranspSI Where trans.Numcot_TransSi = Int32.Parse(cotacao)).ToList()
                         ' Only the first transport link with this eight-field key is classified
                         ' and reported. The outer filter already fixes the cotação, so this drops
                         ' repeats within one cotação and across the whole loop.
-                        If listaTranspSiRepetidos.FindIndex(Function(per) per.EmpOri_TransSi = tranporte.EmpOri_TransSi AndAlso
+                        If listaTranspSiRepetidos.FindIndex(Function(per) per.Empresa_TransSi = tranporte.Empresa_TransSi AndAlso
                                                        per.Obra_TransSi = tranporte.Obra_TransSi AndAlso
-                                                       per.Cot_TransSi = tranporte.Cot_TransSi AndAlso
+                                                       per.Numcot_TransSi = tranporte.Numcot_TransSi AndAlso
                                                        per.Prod_TransSi = tranporte.Prod_TransSi AndAlso
                                                        per.Contrato_TransSi = tranporte.Contrato_TransSi AndAlso
                                                        per.Item_TransSi = tranporte.Item_TransSi AndAlso
@@ -66,14 +66,14 @@ Partial Public Class TransferenciaCustoPedidos
                             ' A link counts as informed when at least one plan entry matches its
                             ' original company, obra, cotação, product, contract, item, service
                             ' and PL input.
-                            If _listaPlanTransfCusto.Where(Function(per) per.EmprOriginal_planejaca = tranporte.EmpOri_TransSi AndAlso
-                                                                         per.ObraOriginal_planejaca = tranporte.Obra_TransSi AndAlso
-                                                                         per.Cotacao_planejaca = tranporte.Cot_TransSi AndAlso
-                                                                         per.ProdutoOriginal_planejaca = tranporte.Prod_TransSi AndAlso
-                                                                         per.ContratoOriginal_planejaca = tranporte.Contrato_TransSi AndAlso
-                                                                         per.ItemOriginal_planejaca = tranporte.Item_TransSi AndAlso
-                                                                         per.ServicoOriginal_planejaca = tranporte.Serv_TransSi AndAlso
-                                                                         per.CodInsumoPlOriginal_planejaca = tranporte.InsPl_TransSi).Count() = 0 Then
+                            If _listaPlanTransfCusto.Where(Function(per) per.Empresa = tranporte.Empresa_TransSi AndAlso
+                                                                         per.ObraOrigem = tranporte.Obra_TransSi AndAlso
+                                                                         per.Cotacao_planejaca = tranporte.Numcot_TransSi AndAlso
+                                                                         per.ProdutoOrigem = tranporte.Prod_TransSi AndAlso
+                                                                         per.ContratoOrigem = tranporte.Contrato_TransSi AndAlso
+                                                                         per.ItemOrigem = tranporte.Item_TransSi AndAlso
+                                                                         per.ServicoOrigem = tranporte.Serv_TransSi AndAlso
+                                                                         per.InsumoOrigem = tranporte.InsPl_TransSi).Count() = 0 Then
                                 ' No match means this link is missing from the transfer, which
                                 ' blocks it.
                                 transporteNaoInclusoNaParcelaDiferenteDePVC = transporteNaoInclusoNaParcelaDiferenteDePVC + mensagemErro
@@ -170,14 +170,14 @@ Partial Public Class TransferenciaCustoPedidos
                         listaPedidos = Split(listaPedidosTempServ, ",").ToList()
                         listaPedidos = listaPedidos.Distinct().ToList()
                         For Each pedidoTran In listaPedidos
-                            For Each pedidoCot In (From ped In _listaItemPedSiPedidosMesmaCotacao Where ped.Pedido_pedsi = Int32.Parse(pedidoTran)).ToList()
+                            For Each pedidoCot In (From ped In _listaItemPedSiPedidosMesmaCotacao Where ped.NumPedido_pedsi = Int32.Parse(pedidoTran)).ToList()
                                 ' The dedup list is shared by all cotações, and its key holds the
                                 ' pedido but not the cotação. An item reached through two cotações
                                 ' is therefore reported once, under the cotação where it was first
                                 ' met, and the plan match below also uses that cotação.
                                 If listaPedidosRepetidos.FindIndex(Function(ped) ped.Empresa_pedsi = pedidoCot.Empresa_pedsi AndAlso
                                                                                     ped.Obra_pedsi = pedidoCot.Obra_pedsi AndAlso
-                                                                                    ped.Pedido_pedsi = pedidoCot.Pedido_pedsi AndAlso
+                                                                                    ped.NumPedido_pedsi = pedidoCot.NumPedido_pedsi AndAlso
                                                                                     ped.Produto_pedsi = pedidoCot.Produto_pedsi AndAlso
                                                                                     ped.Contrato_pedsi = pedidoCot.Contrato_pedsi AndAlso
                                                                                     ped.Item_pedsi = pedidoCot.Item_pedsi AndAlso
@@ -199,14 +199,14 @@ Partial Public Class TransferenciaCustoPedidos
                                     ' Cotacao_planejaca is only parsed for entries whose company
                                     ' and obra already match. A non-numeric value in such an entry
                                     ' throws FormatException, which the Catch rethrows.
-                                    If _listaPlanTransfCusto.Where(Function(per) per.EmprOriginal_planejaca = pedidoCot.Empresa_pedsi AndAlso
-                                                                               per.ObraOriginal_planejaca = pedidoCot.Obra_pedsi AndAlso
+                                    If _listaPlanTransfCusto.Where(Function(per) per.Empresa = pedidoCot.Empresa_pedsi AndAlso
+                                                                               per.ObraOrigem = pedidoCot.Obra_pedsi AndAlso
                                                                                Int32.Parse(per.Cotacao_planejaca) = Int32.Parse(cotacao) AndAlso
-                                                                               per.ProdutoOriginal_planejaca = pedidoCot.Produto_pedsi AndAlso
-                                                                               per.ContratoOriginal_planejaca = pedidoCot.Contrato_pedsi AndAlso
-                                                                               per.ItemOriginal_planejaca = pedidoCot.Item_pedsi AndAlso
-                                                                               per.ServicoOriginal_planejaca = pedidoCot.Servico_pedsi AndAlso
-                                                                               per.CodInsumoPlOriginal_planejaca = pedidoCot.InsVinc_pedsi).Count() = 0 Then
+                                                                               per.ProdutoOrigem = pedidoCot.Produto_pedsi AndAlso
+                                                                               per.ContratoOrigem = pedidoCot.Contrato_pedsi AndAlso
+                                                                               per.ItemOrigem = pedidoCot.Item_pedsi AndAlso
+                                                                               per.ServicoOrigem = pedidoCot.Servico_pedsi AndAlso
+                                                                               per.InsumoOrigem = pedidoCot.InsVinc_pedsi).Count() = 0 Then
                                         pedidosNaoIncluso = pedidosNaoIncluso + mensagemErro
                                     Else
                                         segundoPedidoClienteNaoInclusoParceladoPVC = segundoPedidoClienteNaoInclusoParceladoPVC + mensagemErro
@@ -254,12 +254,12 @@ Partial Public Class TransferenciaCustoPedidos
             ' Requisições with NumPedFrete_ReqComp = 0 have no freight order and are skipped.
             For Each requisicao In _listaRequisicoesPedidosFreteValidacao.Where(Function(p) p.NumPedFrete_ReqComp <> 0).ToList()
 
-                For Each PedidoSI In _listaItemPedSiReqPedFreteValidacao.Where(Function(pedFrete) pedFrete.Pedido_pedsi = requisicao.Num_ReqComp).ToList()
+                For Each PedidoSI In _listaItemPedSiReqPedFreteValidacao.Where(Function(pedFrete) pedFrete.NumPedido_pedsi = requisicao.Num_ReqComp).ToList()
                     ' The same eight-field dedup as the other checks. Pedido_pedsi is part of the
                     ' key, so an item is reported once per pedido.
                     If listaSePedidosRepetidos.FindIndex(Function(ped) ped.Empresa_pedsi = PedidoSI.Empresa_pedsi AndAlso
                                                                         ped.Obra_pedsi = PedidoSI.Obra_pedsi AndAlso
-                                                                        ped.Pedido_pedsi = PedidoSI.Pedido_pedsi AndAlso
+                                                                        ped.NumPedido_pedsi = PedidoSI.NumPedido_pedsi AndAlso
                                                                         ped.Produto_pedsi = PedidoSI.Produto_pedsi AndAlso
                                                                         ped.Contrato_pedsi = PedidoSI.Contrato_pedsi AndAlso
                                                                         ped.Item_pedsi = PedidoSI.Item_pedsi AndAlso
@@ -276,13 +276,13 @@ Partial Public Class TransferenciaCustoPedidos
                                        "Insumo PL origem: " & PedidoSI.InsVinc_pedsi & vbCrLf & vbCrLf
                         ' This match has no cotação condition, so the seven original fields alone
                         ' decide.
-                        If _listaPlanTransfCusto.Where(Function(per) per.EmprOriginal_planejaca = PedidoSI.Empresa_pedsi AndAlso
-                                                                     per.ObraOriginal_planejaca = PedidoSI.Obra_pedsi AndAlso
-                                                                     per.ProdutoOriginal_planejaca = PedidoSI.Produto_pedsi AndAlso
-                                                                     per.ContratoOriginal_planejaca = PedidoSI.Contrato_pedsi AndAlso
-                                                                     per.ItemOriginal_planejaca = PedidoSI.Item_pedsi AndAlso
-                                                                     per.ServicoOriginal_planejaca = PedidoSI.Servico_pedsi AndAlso
-                                                                     per.CodInsumoPlOriginal_planejaca = PedidoSI.InsVinc_pedsi).Count() = 0 Then
+                        If _listaPlanTransfCusto.Where(Function(per) per.Empresa = PedidoSI.Empresa_pedsi AndAlso
+                                                                     per.ObraOrigem = PedidoSI.Obra_pedsi AndAlso
+                                                                     per.ProdutoOrigem = PedidoSI.Produto_pedsi AndAlso
+                                                                     per.ContratoOrigem = PedidoSI.Contrato_pedsi AndAlso
+                                                                     per.ItemOrigem = PedidoSI.Item_pedsi AndAlso
+                                                                     per.ServicoOrigem = PedidoSI.Servico_pedsi AndAlso
+                                                                     per.InsumoOrigem = PedidoSI.InsVinc_pedsi).Count() = 0 Then
                             SePedidoNaoIncluso = SePedidoNaoIncluso + mensagemErro
                         Else
                             SePedidoClienteNaoIncluso = SePedidoClienteNaoIncluso + mensagemErro
@@ -352,13 +352,13 @@ Partial Public Class TransferenciaCustoPedidos
                             ' The match ignores the process, the requisição and the cotação. One
                             ' plan entry with the same original company, obra, product, contract,
                             ' item, Comp_itsi and PL input covers the item under every process.
-                            If _listaPlanTransfCusto.Where(Function(per) per.EmprOriginal_planejaca = procSi.Empresa_itsi AndAlso
-                                                                   per.ObraOriginal_planejaca = procSi.Obra_itsi AndAlso
-                                                                   per.ProdutoOriginal_planejaca = procSi.Prod_itsi AndAlso
-                                                                   per.ContratoOriginal_planejaca = procSi.Contrato_itsi AndAlso
-                                                                   per.ItemOriginal_planejaca = procSi.Item_itsi AndAlso
-                                                                   per.ServicoOriginal_planejaca = procSi.Comp_itsi AndAlso
-                                                                   per.CodInsumoPlOriginal_planejaca = procSi.InsumoPL_itsi).Count() = 0 Then
+                            If _listaPlanTransfCusto.Where(Function(per) per.Empresa = procSi.Empresa_itsi AndAlso
+                                                                   per.ObraOrigem = procSi.Obra_itsi AndAlso
+                                                                   per.ProdutoOrigem = procSi.Prod_itsi AndAlso
+                                                                   per.ContratoOrigem = procSi.Contrato_itsi AndAlso
+                                                                   per.ItemOrigem = procSi.Item_itsi AndAlso
+                                                                   per.ServicoOrigem = procSi.Comp_itsi AndAlso
+                                                                   per.InsumoOrigem = procSi.InsumoPL_itsi).Count() = 0 Then
                                 ProcessoNaoIncluso = ProcessoNaoIncluso + mensagemErro
                             Else
                                 ProcessoIncluso = ProcessoIncluso + mensagemErro

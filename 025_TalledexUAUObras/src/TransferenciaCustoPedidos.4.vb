@@ -61,7 +61,7 @@ Partial Public Class TransferenciaCustoPedidos
 
                 For Each Cot In listaCotacoesVerificadas
 
-                    For Each Dado In _listaDadosProcCotValidacao.Where(Function(z) z.Cotacao_Proc = Cot).ToList()
+                    For Each Dado In _listaDadosProcCotValidacao.Where(Function(z) z.NumCot_Proc = Cot).ToList()
 
                         For Each Item In _listaItemProcSiCotValidacao.Where(Function(z) z.Processo_itsi = Dado.Num_Proc).ToList()
 

@@ -179,7 +179,7 @@ Partial Public Class TransferenciaCustoPedidos
                             ' quotation's CapIns_temp as unit, and the order's company and
                             ' destination payment condition. When nothing matches, no entry is
                             ' flagged.
-                            posCompIns = listaCompInsDest.FindIndex(Function(ci) ci.Empresa = dadosPed.EmpresaPedido _
+                            posCompIns = listaCompInsDest.FindIndex(Function(ci) ci.Empresa = dadosPed.Empresa_ped _
                                                                     And ci.Cotacao = itCot.Cotacao_temp _
                                                                     And ci.Insumo = planejamentos.InsumoDestino _
                                                                     And ci.CondPag = dadosPed.CondPagDest _

@@ -100,7 +100,7 @@ Partial Public Class TransferenciaProcessoPagamento
                     cmdSQL.AdicionarComando(MontarInsertDadosProcParam(empresaDestino, proc.Key, obraOrigem, processoTransf, obraDestino))
 
                     ' Only the first matching delivery pre-tracking entry is copied.
-                    idx = _listaPreAcompEntregaProcessos.FindIndex(Function(preAcEnt) preAcEnt.Pro_pae = proc.Key AndAlso preAcEnt.Obra_pae = obraOrigem)
+                    idx = _listaPreAcompEntregaProcessos.FindIndex(Function(preAcEnt) preAcEnt.NumProc_pae = proc.Key AndAlso preAcEnt.Obra_pae = obraOrigem)
 
                     If idx <> -1 Then
                         cmdSQL.AdicionarComando(MontarInsertPreAcompEntrega(processoTransf, obraDestino, _listaPreAcompEntregaProcessos.Item(idx).Num_pae))
@@ -183,7 +183,7 @@ Partial Public Class TransferenciaProcessoPagamento
                         ' Pré-Acompanhamento de Entrada
                         MontarListaPreAcompEntregaProcessos(empresaDestino, obraOrigem, vincProc.Key)
 
-                        idx = _listaPreAcompEntregaProcessos.FindIndex(Function(preAcEnt) preAcEnt.Pro_pae = vincProc.Key AndAlso preAcEnt.Obra_pae = obraOrigem)
+                        idx = _listaPreAcompEntregaProcessos.FindIndex(Function(preAcEnt) preAcEnt.NumProc_pae = vincProc.Key AndAlso preAcEnt.Obra_pae = obraOrigem)
 
                         If idx <> -1 Then
                             cmdSQL.AdicionarComando(MontarInsertPreAcompEntrega(processoTransf, obraDestino, _listaPreAcompEntregaProcessos.Item(idx).Num_pae))

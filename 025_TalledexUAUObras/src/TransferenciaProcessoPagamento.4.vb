@@ -234,7 +234,7 @@ Partial Public Class TransferenciaProcessoPagamento
         Dim buscaProcesso As Integer
 
         Try
-            buscaProcesso = _listaProcessosTransf.FindIndex(Function(p) p.Empresa_Proc = empresa AndAlso p.Processo_Proc = processoOrigem AndAlso p.Obra_Proc = obraOrigem)
+            buscaProcesso = _listaProcessosTransf.FindIndex(Function(p) p.Empresa_Proc = empresa AndAlso p.Num_Proc = processoOrigem AndAlso p.Obra_Proc = obraOrigem)
 
             resultado = If(buscaProcesso <> -1, True, False)
             If resultado Then
@@ -242,7 +242,7 @@ Partial Public Class TransferenciaProcessoPagamento
                 Return OrdemCompraAux
             End If
 
-            buscaProcesso = _listaContasPagasProcessos.FindIndex(Function(p) p.Empresa_Pag = empresa AndAlso p.Processo_Pag = processoOrigem AndAlso p.Obra_Pag = obraOrigem)
+            buscaProcesso = _listaContasPagasProcessos.FindIndex(Function(p) p.Empresa_Pag = empresa AndAlso p.NumProc_Pag = processoOrigem AndAlso p.ObraProc_Pag = obraOrigem)
 
             resultado = If(buscaProcesso <> -1, True, False)
 

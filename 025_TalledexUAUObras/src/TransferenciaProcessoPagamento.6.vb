@@ -362,7 +362,7 @@ Partial Public Class TransferenciaProcessoPagamento
                     ' When the insumo is not in _listaInsumos, index is -1. In that case there
                     ' is no unit conversion and no pending adjustment, but the link is still
                     ' written.
-                    index = _listaInsumos.FindIndex(Function(x) x.CodIns_ins = vinc.InsumoProc_itsi) 'Busca o Insumo do itemprocsi de origem
+                    index = _listaInsumos.FindIndex(Function(x) x.Cod_ins = vinc.InsumoProc_itsi) 'Busca o Insumo do itemprocsi de origem
                     ' The pending row must match the mapped destination plan key and also the
                     ' link's month, the destination process and the same InsumoProc.
                     indexSiPend = listaSiPendDest.FindIndex(Function(pend) pend.Obra_si = Me._listaPlanTransfCusto(indexPlanTransfCusto).ObraDestino _
@@ -370,7 +370,7 @@ Partial Public Class TransferenciaProcessoPagamento
                                                     AndAlso pend.Contrato_si = Me._listaPlanTransfCusto(indexPlanTransfCusto).ContratoDestino _
                                                     AndAlso pend.Item_si = Me._listaPlanTransfCusto(indexPlanTransfCusto).ItemDestino _
                                                     AndAlso pend.Comp_si = Me._listaPlanTransfCusto(indexPlanTransfCusto).ServicoDestino _
-                                                    AndAlso pend.Insumo_si = Me._listaPlanTransfCusto(indexPlanTransfCusto).InsumoDestino _
+                                                    AndAlso pend.Ins_si = Me._listaPlanTransfCusto(indexPlanTransfCusto).InsumoDestino _
                                                     AndAlso pend.PLMes_si = vinc.PLMes_itsi _
                                                     AndAlso pend.NumProc_si = processoDestino _
                                                     AndAlso pend.InsumoProc_si = vinc.InsumoProc_itsi) 'Busca o SiPend do destino
@@ -388,7 +388,7 @@ Partial Public Class TransferenciaProcessoPagamento
                     If index <> -1 Then
                         Select Case _listaInsumos(index).G1G2_ins
                             Case 1 'Se for Produto (G1)
-                                indexConv = Me._listaConversaoUnid.FindIndex(Function(x) x.UnidOrig_cu = _listaInsumos(index).Unid1_ins)
+                                indexConv = Me._listaConversaoUnid.FindIndex(Function(x) x.UnidOrig_cu = _listaInsumos(index).Unid_ins)
                                 If indexConv <> -1 Then
                                     ' This overwrites Qtde_itsi on the caller's link object,
                                     ' so the converted quantity is what gets subtracted,

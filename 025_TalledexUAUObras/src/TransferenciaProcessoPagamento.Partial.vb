@@ -46,8 +46,8 @@ Partial Public Class TransferenciaProcessoPagamento
                         ' comparison.
                         If _listaPlanTransfCusto.Where(Function(plan) plan.ObraOrigem = vinc.Obra_itsi And
                                                       plan.ContratoOrigem = vinc.Contrato_itsi And
-                                                      plan.ItemServOrigem = vinc.Item_itsi And
-                                                      plan.InsumoPlOrigem = vinc.InsumoPL_itsi).Count = 0 Then
+                                                      plan.ItemOrigem = vinc.Item_itsi And
+                                                      plan.InsumoOrigem = vinc.InsumoPL_itsi).Count = 0 Then
                             msgNaoTransferidos = msgNaoTransferidos & msgItemCusto
                         Else
                             msgTransferidos = msgTransferidos & msgItemCusto
@@ -62,8 +62,8 @@ Partial Public Class TransferenciaProcessoPagamento
                     ' If the process's contract is not among the contracts being transferred, the
                     ' process and its links are dropped here without any message. The
                     ' partial-selection check below still runs for it.
-                    If listaContratosTransf.Where(Function(cont) cont.NumCont_Cont = nContrato).ToList.Count = 0 Then
-                        _listaProcessosTransf.RemoveAll(Function(proc) proc.NumProc = processo.Key)
+                    If listaContratosTransf.Where(Function(cont) cont.Cod_cont = nContrato).ToList.Count = 0 Then
+                        _listaProcessosTransf.RemoveAll(Function(proc) proc.Num_Proc = processo.Key)
                         _listaItemProcSIProcessos.RemoveAll(Function(prc) prc.NumProc_itsi = processo.Key)
                     End If
                 End If
@@ -80,9 +80,9 @@ Partial Public Class TransferenciaProcessoPagamento
 
                     If nContrato <> 0 Then
                         ' Only the first contract entry with this number is removed.
-                        listaContratosTransf.Remove(listaContratosTransf.Where(Function(cont) cont.NumCont_Cont = nContrato).FirstOrDefault)
+                        listaContratosTransf.Remove(listaContratosTransf.Where(Function(cont) cont.Cod_cont = nContrato).FirstOrDefault)
                         listaContratoPl.RemoveAll(Function(cont) cont.CodCont_ContPl = nContrato)
-                        listaMedicaoPl.RemoveAll(Function(med) med.NumCont_medpl = nContrato)
+                        listaMedicaoPl.RemoveAll(Function(med) med.CodCont_medpl = nContrato)
                         ' This runs before the process is removed below, so the current process is
                         ' still in the list and appears in the returned text.
                         msgProcContrato = RemoverProcessosContrato(nContrato)
@@ -108,7 +108,7 @@ Partial Public Class TransferenciaProcessoPagamento
                     End If
                     ' If the contract step above already removed this process, these calls find
                     ' nothing to remove.
-                    _listaProcessosTransf.RemoveAll(Function(proc) proc.NumProc = processo.Key)
+                    _listaProcessosTransf.RemoveAll(Function(proc) proc.Num_Proc = processo.Key)
                     _listaItemProcSIProcessos.RemoveAll(Function(prc) prc.NumProc_itsi = processo.Key)
                 End If
             Next
@@ -139,7 +139,7 @@ Partial Public Class TransferenciaProcessoPagamento
         Try
             ' Appending "" turns a Nothing column value into an empty string before it is
             ' converted.
-            Dim result As String = _listaProcessosTransf.Where(Function(p) p.NumProc = processo).Select(Function(x) x.GetValueColumn("Contrato_Proc") & "").FirstOrDefault
+            Dim result As String = _listaProcessosTransf.Where(Function(p) p.Num_Proc = processo).Select(Function(x) x.GetValueColumn("Contrato_Proc") & "").FirstOrDefault
             If MetodosGerais.Dbl(result) = 0 Then
                 result = _listaAdiantContrato.Where(Function(adc) adc.Numproc_AdCont = processo).Select(Function(ad) ad.Contrato_AdCont).FirstOrDefault
             End If
@@ -158,13 +158,13 @@ Partial Public Class TransferenciaProcessoPagamento
             ' inside it. Removing from the list being enumerated would throw.
             Dim processosAux = _listaProcessosTransf.ToList
             For Each proc In processosAux
-                contAux = _listaProcessosTransf.Where(Function(p) p.NumProc = proc.NumProc).Select(Function(x) x.GetValueColumn("Contrato_Proc") & "").FirstOrDefault
+                contAux = _listaProcessosTransf.Where(Function(p) p.Num_Proc = proc.Num_Proc).Select(Function(x) x.GetValueColumn("Contrato_Proc") & "").FirstOrDefault
                 If MetodosGerais.Dbl(contAux) = 0 Then
-                    contAux = _listaAdiantContrato.Where(Function(adc) adc.Numproc_AdCont = proc.NumProc).Select(Function(ad) ad.Contrato_AdCont).FirstOrDefault
+                    contAux = _listaAdiantContrato.Where(Function(adc) adc.Numproc_AdCont = proc.Num_Proc).Select(Function(ad) ad.Contrato_AdCont).FirstOrDefault
                 End If
                 If MetodosGerais.Dbl(contAux) = contrato Then
                     _listaProcessosTransf.Remove(proc)
-                    _listaItemProcSIProcessos.RemoveAll(Function(pgto) pgto.NumProc_itsi = proc.NumProc)
+                    _listaItemProcSIProcessos.RemoveAll(Function(pgto) pgto.NumProc_itsi = proc.Num_Proc)
                     ' Builds a comma-separated list, e.g. "12, 15".
                     result &= (If(result <> "", ", ", "") & CStr(proc.Num_Proc))
                 End If

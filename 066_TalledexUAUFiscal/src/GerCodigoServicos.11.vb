@@ -197,7 +197,7 @@ Partial Public Class GerCodigoServicos
 
         ' This is the city of the supplier's main address, set to 0 when missing or non-numeric.
         ' It runs before the Try, but since that Try only rethrows, errors propagate the same way.
-        If Integer.TryParse(New GerPessoas().ConsultarEnderecoPorPessoaETipo(CodigoPessoa, EnderecoWebServices.Principal).GetInfoData.GetValueColumn("NumCid_pend"), codigoCidadeEmitente) = False Then
+        If Integer.TryParse(New GerPessoas().ConsultarEnderecoPorPessoaETipo(CodigoPessoa, PesEndereco.TipoEndereco.Principal).GetInfoData.GetValueColumn("NumCid_pend"), codigoCidadeEmitente) = False Then
             codigoCidadeEmitente = 0
         End If
 

@@ -351,7 +351,7 @@ Partial Public Class GerCodigoServicos
                     ' The exempt part is the band's reduction factor applied to the service value
                     ' before deductions, rounded to 2 places.
                     baseIsentaIRRF = MetodosGerais.ArredN(Me.GetListaFatorReducaoPorFaixa * _BaseReducaoIRRF, 2)
-                    ValorReduzido = Me.BaseReducaoIRRF(ValorBase, Aliquotas.PorcAliquota, rs("ValorDeducao_IR").Value, baseIsentaIRRF)
+                    ValorReduzido = Me.GetListaValorReducaoPorFaixa(ValorBase, Aliquotas.PorcAliquota, rs("ValorDeducao_IR").Value, baseIsentaIRRF)
 
                     Aliquotas.ValorDeducao = rs("ValorDeducao_IR").Value + ValorReduzido
                     ' This holds the deduction per dependant, not the total already subtracted

@@ -158,9 +158,9 @@ Partial Public Class GerCodigoServicos
         Dim _Capdesc As New CAP
 
         Try
-            ' Uses the city of the supplier's income-establishment address. A missing or
+            ' Uses the city of the supplier's main address. A missing or
             ' non-numeric city becomes 0.
-            If Not Integer.TryParse(_Pessoas.ConsultarEnderecoPorPessoaETipo(codigoPessoa, PessoaEndereco.PessoaEstabelecimentoRenda).GetInfoData.GetValueColumn("NumCid_pend"), codigoCidadePessoa) Then
+            If Not Integer.TryParse(_Pessoas.ConsultarEnderecoPorPessoaETipo(codigoPessoa, PesEndereco.TipoEndereco.Principal).GetInfoData.GetValueColumn("NumCid_pend"), codigoCidadePessoa) Then
                 codigoCidadePessoa = 0
             End If
 
@@ -195,7 +195,7 @@ Partial Public Class GerCodigoServicos
                     ' due-date type skips the next-date step.
                     If rsDescontoContrato.Fields("TipoVenc").Value & "" <> "" Then
                         dadosTipoVenc = _TipoVencimento.ConsultarTipoVencimentoPorChave(rsDescontoContrato.Fields("TipoVenc").Value & "").GetInfoData
-                        DataVencToda = _TipoVencimento.ProximaData(DataVencToda, dadosTipoVenc, False, CheckDate.Util, codigoEmpresa, Nothing)
+                        DataVencToda = _TipoVencimento.ProximaData(DataVencToda, dadosTipoVenc, False, UtilizarFeriado, codigoEmpresa, Nothing)
                     End If
 
                     ' Applied to every row, even with no due-date type, so the due date always
@@ -206,31 +206,31 @@ Partial Public Class GerCodigoServicos
 
                     ' Legal entities get all six taxes from the configured base and rate
                     ' percentages. Every other person type gets only IRRF, INSS and ISS.
-                    If tipoPessoa = TipoDePessoa.PessoaJuridica Then
+                    If tipoPessoa = GerPessoas.EnumTipoPessoa.Juridica Then
                         Select Case rsDescontoContrato.Fields("TipoImpostoCad").Value
-                            Case TipoImposto.IRRF
+                            Case TiposDeImpostoNotaFiscal.IRRF
                                 ' Example: service 10000.00, base 100 %, rate 1.5 % gives 10000 *
                                 ' 100 / 100 * 0.015 = 150.00.
                                 valorImposto = ValorServico * ConfiguracaoImposto.PorcBaseCalculoIRRF_csf / 100 * (ConfiguracaoImposto.PorcIRRF_csf / 100)
                                 codNaturza = ConfiguracaoImposto.PorcIRRF_csf
                                 CodigoCapProc = ConfiguracaoImposto.IRRF_CAPSERVICO
                                 DescCapProc = ConfiguracaoImposto.IRRF_CAPDESCSERVICO
-                            Case TipoImposto.PIS
+                            Case TiposDeImpostoNotaFiscal.PIS
                                 valorImposto = ValorServico * ConfiguracaoImposto.PorcBaseCalculoPIS_csf / 100 * (ConfiguracaoImposto.PorcPIS_csf / 100)
                                 codNaturza = ConfiguracaoImposto.PorcPIS_csf
                                 CodigoCapProc = ConfiguracaoImposto.PIS_CAPSERVICO
                                 DescCapProc = ConfiguracaoImposto.PIS_CAPDESCSERVICO
-                            Case TipoImposto.COFINS
+                            Case TiposDeImpostoNotaFiscal.COFINS
                                 valorImposto = ValorServico * ConfiguracaoImposto.PorcBaseCalculoCOFINS_csf / 100 * (ConfiguracaoImposto.PorcCOFINS_csf / 100)
                                 codNaturza = ConfiguracaoImposto.PorcCOFINS_csf
                                 CodigoCapProc = ConfiguracaoImposto.COFINS_CAPSERVICO
                                 DescCapProc = ConfiguracaoImposto.COFINS_CAPDESCSERVICO
-                            Case TipoImposto.CSLL
+                            Case TiposDeImpostoNotaFiscal.CSLL
                                 valorImposto = ValorServico * ConfiguracaoImposto.PorcBaseCalculoCSLL_csf / 100 * (ConfiguracaoImposto.PorcCSLL_csf / 100)
                                 codNaturza = ConfiguracaoImposto.PorcCSLL_csf
                                 CodigoCapProc = ConfiguracaoImposto.CSLL_CAPSERVICO
                                 DescCapProc = ConfiguracaoImposto.CSLL_CAPDESCSERVICO
-                            Case TipoImposto.INSS
+                            Case TiposDeImpostoNotaFiscal.INSS
                                 ' The additional INSS rate is added only when
                                 ' DeduzirNfINSSAdicional_csf is set. Example: 10000.00, base 50 %,
                                 ' 11 % + 2 % gives 5000 * 0.13 = 650.00.
@@ -238,7 +238,7 @@ Partial Public Class GerCodigoServicos
                                 codNaturza = ConfiguracaoImposto.PorcINSS_csf + IIf(ConfiguracaoImposto.DeduzirNfINSSAdicional_csf, ConfiguracaoImposto.PorcINSSAdicional_csf, 0)
                                 CodigoCapProc = ConfiguracaoImposto.INSS_CAPSERVICO
                                 DescCapProc = ConfiguracaoImposto.INSS_CAPDESCSERVICO
-                            Case TipoImposto.ISS
+                            Case TiposDeImpostoNotaFiscal.ISS
                                 valorImposto = ValorServico * ConfiguracaoImposto.PorcBaseCalculoISS_csfp / 100 * (ConfiguracaoImposto.PorcISS_csfp / 100)
                                 codNaturza = ConfiguracaoImposto.PorcISS_csfp
                                 CodigoCapProc = ConfiguracaoImposto.ISS_CAPSERVICO
@@ -246,7 +246,7 @@ Partial Public Class GerCodigoServicos
                         End Select
                     Else
                         Select Case rsDescontoContrato.Fields("TipoImpostoCad").Value
-                            Case TipoImposto.IRRF
+                            Case TiposDeImpostoNotaFiscal.IRRF
                                 ' AnoVigente must hold text that CDate can parse as a date.
                                 prmCodigoServFiscalPF = BuscarCodigoServicoFiscalIRRFPF(numeroServico, codigoPessoa, ValorServico, CDate(AnoVigente), False)
                                 ' Rate times base minus the deduction, floored at zero. Example:
@@ -259,7 +259,7 @@ Partial Public Class GerCodigoServicos
                                 codNaturza = prmCodigoServFiscalPF.PorcAliquota
                                 CodigoCapProc = ConfiguracaoImposto.IRRF_CAPSERVICO
                                 DescCapProc = ConfiguracaoImposto.IRRF_CAPDESCSERVICO
-                            Case TipoImposto.INSS
+                            Case TiposDeImpostoNotaFiscal.INSS
                                 ' Argument order differs from the IRRF call, with the person
                                 ' first. The amount comes back already computed, so no rate is
                                 ' applied here.
@@ -268,7 +268,7 @@ Partial Public Class GerCodigoServicos
                                 codNaturza = prmCodigoServFiscalPF.PorcAliquota
                                 CodigoCapProc = ConfiguracaoImposto.INSS_CAPSERVICO
                                 DescCapProc = ConfiguracaoImposto.INSS_CAPDESCSERVICO
-                            Case TipoImposto.ISS
+                            Case TiposDeImpostoNotaFiscal.ISS
                                 valorImposto = ValorServico * ConfiguracaoImposto.PorcBaseCalculoISS_csfp / 100 * (ConfiguracaoImposto.PorcISS_csfp / 100)
                                 codNaturza = ConfiguracaoImposto.PorcISS_csfp
                                 CodigoCapProc = ConfiguracaoImposto.ISS_CAPSERVICO
@@ -304,7 +304,7 @@ Partial Public Class GerCodigoServicos
                         'estiver recuperando o imposto principal, espero achar aqui o imposto adicional
                         'para que o tipo de imposto seja corretamente gravado
                         If gerarRetencoesPeloValorDaNF AndAlso
-                            rsDescontoContrato.Fields("TipoImposto").Value = TipoImposto.RetencaoAdicional Then
+                            rsDescontoContrato.Fields("TipoImposto").Value = TiposDeImpostoNotaFiscal.CSRF Then
 
                             tipoRegimeTributario = rsDescontoContrato.Fields("TipoImpostoCad").Value
                         End If
@@ -320,14 +320,14 @@ Partial Public Class GerCodigoServicos
                             ' Or, not OrElse, so the minimum query runs even for
                             ' RetencaoAdicional. Those rows are always accepted here. Their merged
                             ' total is checked after the loop instead.
-                            If VerificarDescontoMaiorValorMinimoRetencao(codigoEmpresa, numeroImposto, valorImposto) Or tipoRegimeTributario = TipoImposto.RetencaoAdicional Then
+                            If VerificarDescontoMaiorValorMinimoRetencao(codigoEmpresa, numeroImposto, valorImposto) Or tipoRegimeTributario = TiposDeImpostoNotaFiscal.CSRF Then
                                 DescontoPoupupado = New DescontoImpostoCodigoServicoFiscal()
 
                                 If DescProcPrinc = True Then
                                     DataVencToda = Now.Date
                                     If _DescontoContratoProc.Fields("TipoVenc").Value & "" <> "" Then
                                         dadosTipoVenc = _TipoVencimento.ConsultarTipoVencimentoPorChave(_DescontoContratoProc.Fields("TipoVenc").Value & "").GetInfoData
-                                        DataVencToda = _TipoVencimento.ProximaData(DataVencToda, dadosTipoVenc, False, CheckDate.Util, codigoEmpresa, Nothing)
+                                        DataVencToda = _TipoVencimento.ProximaData(DataVencToda, dadosTipoVenc, False, UtilizarFeriado, codigoEmpresa, Nothing)
                                     End If
                                     DataVencToda = _TipoVencimento.RetornaDataUtil(DataVencToda, UtilizarFeriado, codigoEmpresa, "", 0)
                                     DescontoPoupupado = PreencheDescontoContratoPorServicoFiscal(numeroImposto, _DescontoContratoProc.Fields("DescrCodImposto").Value, _DescontoContratoProc.Fields("ItemProcesso").Value, _DescontoContratoProc.Fields("DescItemProcesso").Value,
@@ -377,7 +377,7 @@ Partial Public Class GerCodigoServicos
                     ' FindAll returns a separate list, so removing from ListaImpostos inside this
                     ' loop does not break the enumeration. When gerarRetencoesPeloValorDaNF is
                     ' True, additional retentions are kept whatever their total.
-                    For Each itemRetencaoAdicional In ListaImpostos.FindAll(Function(x) x.TipoDesconto = TipoImposto.RetencaoAdicional)
+                    For Each itemRetencaoAdicional In ListaImpostos.FindAll(Function(x) x.TipoDesconto = TiposDeImpostoNotaFiscal.CSRF)
                         If Not VerificarDescontoMaiorValorMinimoRetencao(codigoEmpresa, itemRetencaoAdicional.CodImposto, itemRetencaoAdicional.ValorImposto) Then
                             ListaImpostos.Remove(itemRetencaoAdicional)
                             Continue For

@@ -369,7 +369,7 @@ Imports Talledex.UAU.Repositorio
             dao.Query.AddResultColumn(_Empresas.Parameters.Fone_emp.ColumnName)
             dao.Query.AddResultColumn(_Empresas.Parameters.DDDFax_Emp.ColumnName)
             dao.Query.AddResultColumn(_Empresas.Parameters.Fax_emp.ColumnName)
-            dao.Query.AddResultColumn(_Cidades.Parameters.CodIBGE_cid.ColumnAlias, "CodIBGE")
+            dao.Query.AddResultColumn(_Cidades.Parameters.CodIBGE_cid.ColumnName, "CodIBGE")
 
             dao.Joins.Add("LogBairro", DAL.JoinParameter.enumJoinType.Left)
             dao.Joins("LogBairro").NumBrr_emp.JoinColumn = _LogBairro.Parameters.NumBrr_logBrr.ColumnName

@@ -98,9 +98,9 @@ Public Class GerMapaLucroImobiliario
                         Try
                             Dim chaveAgrupacao As String = "CONFIGMAPA " & parametro.NumeroProjeto
 
-                            oGerAnexo.InserirComentario(GerAnexo.TipoComentario.projeto, chaveAgrupacao, origemDeChamada & " - O mapa foi " & IIf(bytAprovaOuDesaprova = 0, "aprovado", "desaprovado") & " - Mês/ano " & parametro.DataMesInicial.ToString("MM-yyyy") & " até " & parametro.DataMesFinal.ToString("MM-yyyy") & ".", Now, UAUInfra.ContextoSeguranca.UsuarioUAU.ToUpper, 0, Nothing, GerAnexo.TipoSelecaoComentario.Todos, Nothing)
+                            oGerAnexo.InserirComentario(GerAnexo.TipoComentario.Interna, chaveAgrupacao, origemDeChamada & " - O mapa foi " & IIf(bytAprovaOuDesaprova = 0, "aprovado", "desaprovado") & " - Mês/ano " & parametro.DataMesInicial.ToString("MM-yyyy") & " até " & parametro.DataMesFinal.ToString("MM-yyyy") & ".", Now, UAUInfra.ContextoSeguranca.UsuarioUAU.ToUpper, 0, Nothing, GerAnexo.TipoSelecaoComentario.Todos, Nothing)
 
-                            oGerAnexo.AtualizarVinculos(GerAnexo.TipoAnexo.projeto, chaveAgrupacao, String.Empty, True)
+                            oGerAnexo.AtualizarVinculos(GerAnexo.TipoAnexo.Comentario, chaveAgrupacao, String.Empty, True)
                         Catch ex As Exception
                             Throw
                         End Try

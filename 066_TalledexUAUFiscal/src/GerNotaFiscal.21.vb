@@ -46,7 +46,7 @@ Partial Public Class GerNotaFiscal
             End If
 
             'Checa se o usuário tem permissão ao documento fiscal
-            objValPermissao = objGerPermissoes.UsuarioPossuiPermissao(usuarioLogado, CShort(codEmpresa), obraVenda, "CLDOCFISC", EnumPermissaoUAU.pmtPermissaoUAUDesativada)
+            objValPermissao = objGerPermissoes.UsuarioPossuiPermissao(usuarioLogado, CShort(codEmpresa), obraVenda, "CLDOCFISC", EnumPermissaoUAU.Consulta)
             ' The permission checked is "CLDOCFISC" for the sale's company and site. The message
             ' text comes from the permission check itself rather than being built here.
             If objValPermissao.TemPermissao = False Then

@@ -350,4 +350,12 @@ Public Class AcServicoInfo
 		Return Me._TypedColumnNames
 	End Function
 
+    ''' <summary>
+    ''' Progress key as produto, contrato, serviço and item run together, in the order the
+    ''' callers build it.
+    ''' </summary>
+    Public Function FormatarChave() As String
+        Return String.Format("{0}{1}{2}{3}", Prod_acs, Contrato_acs, Serv_acs, Item_acs)
+    End Function
+
 End Class

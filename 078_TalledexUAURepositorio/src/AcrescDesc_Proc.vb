@@ -155,4 +155,19 @@ Public Class AcrescDesc_Proc
 
 #End Region
 
+    ''' <summary>
+    ''' Mode of a row (Modo_acd): 0 a row of the instalment itself, as the instalment surcharge
+    ''' sums read it (Tipo_acd 0, Modo_acd 0, TipoAcrescDesc_acd 0).
+    ''' </summary>
+    Public Enum ModoAcrescDesc As Byte
+        Parcela = 0
+    End Enum
+
+    ''' <summary>
+    ''' Kind of a row (TipoAcrescDesc_acd): 0 other surcharges (3 is the fine, 4 late interest).
+    ''' </summary>
+    Public Enum TipoAcrescDesc As Byte
+        Outros = 0
+    End Enum
+
 End Class

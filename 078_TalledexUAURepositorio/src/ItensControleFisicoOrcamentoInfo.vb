@@ -263,4 +263,14 @@ Public Class ItensControleFisicoOrcamentoInfo
       Return _columnNames
    End Function
 
+   ''' <summary>
+   ''' Itens_Proc.CodInsProc_Item, filled when a query joins the process items.
+   ''' </summary>
+   Public Overridable Property CodInsProc_Item() As String
+
+   ''' <summary>
+   ''' Itens_Proc.UnidProc_Item, filled when a query joins the process items.
+   ''' </summary>
+   Public Overridable Property UnidProc_Item() As String
+
 End Class

@@ -158,4 +158,12 @@ Public Class PlanServInfo
     Return cig
   End Function
 
+    ''' <summary>
+    ''' Service key as produto, contrato, item, serviço and month run together, in the order the
+    ''' callers build it.
+    ''' </summary>
+    Public Function FormatarChave() As String
+        Return String.Format("{0}{1}{2}{3}{4}", Prod_pls, Contrato_pls, Item_pls, Serv_pls, Mes_pls)
+    End Function
+
 End Class

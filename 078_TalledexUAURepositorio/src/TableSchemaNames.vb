@@ -281,3 +281,11 @@ Partial Public MustInherit Class _TipoCapacitacao
         Public Const TABLE_NAME As String = "TipoCapacitacao"
     End Class
 End Class
+
+Partial Public Class FiltroContaContabil
+    Public Const TableName As String = "FiltroContaContabil"
+End Class
+
+Partial Public Class DadosProcParam
+    Public Const EntityName As String = "DadosProcParam"
+End Class

@@ -984,9 +984,11 @@ Public MustInherit Class _AuditoriaContabilConciliacao
         End If
     End Sub
 
-    Public Overloads Sub Insert(ByVal objAuditoriaContabilConciliacaoInfo As AuditoriaContabilConciliacaoInfo)
+    ''' <summary>Returns the Num_accl held by the info object after MyBase.Insert has run.</summary>
+    Public Overloads Function Insert(ByVal objAuditoriaContabilConciliacaoInfo As AuditoriaContabilConciliacaoInfo) As Integer
         MyBase.Insert(objAuditoriaContabilConciliacaoInfo)
-    End Sub
+        Return objAuditoriaContabilConciliacaoInfo.Num_accl
+    End Function
 
     Public Overloads Sub Alter(ByVal objAuditoriaContabilConciliacaoInfo As AuditoriaContabilConciliacaoInfo)
         MyBase.Alter(objAuditoriaContabilConciliacaoInfo)

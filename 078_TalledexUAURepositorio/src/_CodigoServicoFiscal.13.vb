@@ -250,7 +250,7 @@ Partial Public MustInherit Class _CodigoServicoFiscal
         ''' not in the list yields Nothing rather than an exception, so check the result before
         ''' reading its conditions.
         ''' </summary>
-        Default Public ReadOnly Property FindByJoinedAlias(ByVal JoinedAlias As String) As JoinClause
+        Default Public ReadOnly Property Item(ByVal JoinedAlias As String) As JoinClause
             Get
                 If MyBase.Contains(JoinedAlias) Then
                     ' A new JoinClause is built on every read, so two lookups of the same

@@ -490,4 +490,62 @@ Public MustInherit Class _ConfigCobrancaAutoObras
         Return objConfigCobrancaAutoObrasInfo
     End Function
 
+    Private _joins As JoinsProxy = Nothing
+    ''' <summary>
+    ''' Registered with Query.SetJoins once, when first read.
+    ''' </summary>
+    Public ReadOnly Property Joins As JoinsProxy
+        Get
+            If _joins Is Nothing Then
+                _joins = New JoinsProxy
+                MyBase.Query.SetJoins(_joins)
+            End If
+            Return _joins
+        End Get
+    End Property
+
+    <System.Runtime.InteropServices.ComVisible(False)>
+    Public Class JoinsProxy
+        Inherits ListJoinsParameter
+
+        Default Public ReadOnly Property Item(ByVal JoinedAlias As String) As JoinClause
+            Get
+                If Me.Contains(JoinedAlias) Then Return New JoinClause(MyBase.Item(JoinedAlias))
+                Return Nothing
+            End Get
+        End Property
+    End Class
+
+    ''' <summary>
+    ''' Join conditions on this table's columns for one joined alias; a column's condition is
+    ''' kept in the join parameter under the column name, so it is added only once.
+    ''' </summary>
+    <System.Runtime.InteropServices.ComVisible(False)>
+    Public Class JoinClause
+        Private ReadOnly _joinParameter As JoinParameter
+
+        Public Sub New(ByVal JParameter As JoinParameter)
+            _joinParameter = JParameter
+        End Sub
+
+        Private Function Condicao(ByVal coluna As String, ByVal parametro As UAUADODB.Parameter) As JoinCondition
+            If _joinParameter.JoinConditions.ContainsKey(coluna) Then Return _joinParameter.JoinConditions(coluna)
+            Dim where As New JoinCondition(coluna, parametro, "", WhereParameter.Operand.Equal, False, Nothing, "ConfigCobrancaAutoObras")
+            _joinParameter.AddJoinCondition(where)
+            Return where
+        End Function
+
+        Public ReadOnly Property Empresa_ccao() As JoinCondition
+            Get
+                Return Condicao(ColumnNames.Empresa_ccao, Parameters.Empresa_ccao)
+            End Get
+        End Property
+
+        Public ReadOnly Property Obra_ccao() As JoinCondition
+            Get
+                Return Condicao(ColumnNames.Obra_ccao, Parameters.Obra_ccao)
+            End Get
+        End Property
+    End Class
+
 End Class

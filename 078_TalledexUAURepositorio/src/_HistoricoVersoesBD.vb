@@ -868,9 +868,10 @@ Public MustInherit Class _HistoricoVersoesBD
         End If
     End Sub
 
-    Public Overloads Sub Insert(ByVal objHistoricoVersoesBDInfo As HistoricoVersoesBDInfo)
+    Public Overloads Function Insert(ByVal objHistoricoVersoesBDInfo As HistoricoVersoesBDInfo) As Integer
         MyBase.Insert(objHistoricoVersoesBDInfo)
-    End Sub
+        Return objHistoricoVersoesBDInfo.Num_hvbd
+    End Function
 
     Public Overloads Sub Alter(ByVal objHistoricoVersoesBDInfo As HistoricoVersoesBDInfo)
         MyBase.Alter(objHistoricoVersoesBDInfo)

@@ -1346,4 +1346,137 @@ Public MustInherit Class _UnidadeEmpreend
         Return objUnidadeEmpreendInfo
     End Function
 
+    ''' <summary>
+    ''' The joins of the query, created once per entity; the join clauses name the columns the
+    ''' callers join on.
+    ''' </summary>
+    Private _joins As JoinsProxy = Nothing
+    Public ReadOnly Property Joins() As JoinsProxy
+        Get
+            If _joins Is Nothing Then
+                _joins = New JoinsProxy()
+                Me.Query.SetJoins(_joins)
+            End If
+            Return _joins
+        End Get
+    End Property
+
+  <System.Runtime.InteropServices.ComVisible(False)> _
+  Public Class JoinClause
+
+    Public Sub New(ByVal JParameter As Talledex.UAU.DAL.JoinParameter)
+      Me._joinparameter = JParameter
+    End Sub
+
+    Public ReadOnly Property TearOff() As TearOffJoinParameter
+      Get
+        If _tearOff Is Nothing Then
+          _tearOff = New TearOffJoinParameter(_joinparameter)
+        End If
+        Return _tearOff
+      End Get
+    End Property
+
+    <System.Runtime.InteropServices.ComVisible(False)> _
+    Public Class TearOffJoinParameter
+
+      Public Sub New(ByVal clause As Talledex.UAU.DAL.JoinParameter)
+        Me._clause = clause
+      End Sub
+
+      Public ReadOnly Property CodTipoUnid_UnE() As Talledex.UAU.DAL.JoinCondition
+        Get
+          Dim jc As Talledex.UAU.DAL.JoinCondition
+          If _clause.JoinConditions.ContainsKey("CodTipoUnid_UnE") Then
+            jc = _clause.JoinConditions("CodTipoUnid_UnE")
+          Else
+            jc = New Talledex.UAU.DAL.JoinCondition("CodTipoUnid_UnE", _UnidadeEmpreend.Parameters.CodTipoUnid_UnE, "", Talledex.UAU.DAL.WhereParameter.Operand.Equal, False, Nothing, "UnidadeEmpreend")
+            _clause.AddJoinCondition(jc)
+          End If
+          Return jc
+        End Get
+      End Property
+
+      Public ReadOnly Property NumBloco_UnE() As Talledex.UAU.DAL.JoinCondition
+        Get
+          Dim jc As Talledex.UAU.DAL.JoinCondition
+          If _clause.JoinConditions.ContainsKey("NumBloco_UnE") Then
+            jc = _clause.JoinConditions("NumBloco_UnE")
+          Else
+            jc = New Talledex.UAU.DAL.JoinCondition("NumBloco_UnE", _UnidadeEmpreend.Parameters.NumBloco_UnE, "", Talledex.UAU.DAL.WhereParameter.Operand.Equal, False, Nothing, "UnidadeEmpreend")
+            _clause.AddJoinCondition(jc)
+          End If
+          Return jc
+        End Get
+      End Property
+
+      Public ReadOnly Property NumCatSetR_UnE() As Talledex.UAU.DAL.JoinCondition
+        Get
+          Dim jc As Talledex.UAU.DAL.JoinCondition
+          If _clause.JoinConditions.ContainsKey("NumCatSetR_UnE") Then
+            jc = _clause.JoinConditions("NumCatSetR_UnE")
+          Else
+            jc = New Talledex.UAU.DAL.JoinCondition("NumCatSetR_UnE", _UnidadeEmpreend.Parameters.NumCatSetR_UnE, "", Talledex.UAU.DAL.WhereParameter.Operand.Equal, False, Nothing, "UnidadeEmpreend")
+            _clause.AddJoinCondition(jc)
+          End If
+          Return jc
+        End Get
+      End Property
+
+      Private _clause As Talledex.UAU.DAL.JoinParameter
+    End Class
+
+    Public ReadOnly Property CodTipoUnid_UnE() As Talledex.UAU.DAL.JoinCondition
+      Get
+        If _CodTipoUnid_UnE_J Is Nothing Then
+          _CodTipoUnid_UnE_J = TearOff.CodTipoUnid_UnE
+        End If
+        Return _CodTipoUnid_UnE_J
+      End Get
+    End Property
+
+    Public ReadOnly Property NumBloco_UnE() As Talledex.UAU.DAL.JoinCondition
+      Get
+        If _NumBloco_UnE_J Is Nothing Then
+          _NumBloco_UnE_J = TearOff.NumBloco_UnE
+        End If
+        Return _NumBloco_UnE_J
+      End Get
+    End Property
+
+    Public ReadOnly Property NumCatSetR_UnE() As Talledex.UAU.DAL.JoinCondition
+      Get
+        If _NumCatSetR_UnE_J Is Nothing Then
+          _NumCatSetR_UnE_J = TearOff.NumCatSetR_UnE
+        End If
+        Return _NumCatSetR_UnE_J
+      End Get
+    End Property
+
+    Private _CodTipoUnid_UnE_J As Talledex.UAU.DAL.JoinCondition = Nothing
+    Private _NumBloco_UnE_J As Talledex.UAU.DAL.JoinCondition = Nothing
+    Private _NumCatSetR_UnE_J As Talledex.UAU.DAL.JoinCondition = Nothing
+
+    Private _joinparameter As Talledex.UAU.DAL.JoinParameter
+    Private _tearOff As TearOffJoinParameter
+  End Class
+
+  <System.Runtime.InteropServices.ComVisible(False)> _
+  Public Class JoinsProxy
+    Inherits Talledex.UAU.DAL.DynamicQuery.ListJoinsParameter
+
+    ''' <summary>
+    ''' Nothing for an alias that is not in the list.
+    ''' </summary>
+    Default Public ReadOnly Property Item(ByVal JoinedAlias As String) As JoinClause
+      Get
+        If MyBase.Contains(JoinedAlias) Then
+          Return New JoinClause(MyBase.Item(JoinedAlias))
+        Else
+          Return Nothing
+        End If
+      End Get
+    End Property
+  End Class
+
 End Class

@@ -287,6 +287,12 @@ namespace UAUADODB
                 if (string.IsNullOrEmpty(Table.TableName)) Table.TableName = "Recordset";
                 Table.WriteXml(path, XmlWriteMode.WriteSchema);
             }
+            else if (Destination is StreamClass stream)
+            {
+                if (string.IsNullOrEmpty(Table.TableName)) Table.TableName = "Recordset";
+                stream.Buffer.SetLength(0);
+                Table.WriteXml(stream.Buffer, XmlWriteMode.WriteSchema);
+            }
         }
 
         // ---- changes --------------------------------------------------------------------------

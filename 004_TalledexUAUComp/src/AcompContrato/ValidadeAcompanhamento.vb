@@ -22,7 +22,7 @@ Namespace AcompContrato
         ''' TipoAcaoRegistro, ExibeMensNoForm and CodAec keep their type defaults (0, False, 0)
         ''' unless set afterwards.
         ''' </summary>
-        Public Sub New(ByVal acompanhamentoValido As Boolean, ByVal mensagem As String, ByVal valorRet As Object)
+        Public Sub New(ByVal acompanhamentoValido As Boolean, ByVal mensagem As String, Optional ByVal valorRet As Object = Nothing)
             Me.AcompValido = acompanhamentoValido
             Me.MensValidacao = mensagem
             Me.ValorRetorno = valorRet

@@ -50,7 +50,7 @@ Public Class ValidacaoPedido
         Dim ret As New ResultadoExecucao
         Try
             'Validaçao 1
-            ret = ValidarPermissao(Comp.EnumPermissaoUAU.Acessar, "ALPEDIDO", _login)
+            ret = ValidarPermissao(Comp.EnumPermissaoUAU.Alteracao, "ALPEDIDO", _login)
             If Not ret.Sucesso Then Return ret
             'Validacao 2
             If Not ValidarSePedidoRequisicaoCompra() Then
@@ -65,7 +65,7 @@ Public Class ValidacaoPedido
             End If
             ' Validacao 4
             If _infoPedido.GetValueColumn("Tipo_ped") = enTipoPedido.eEmergencial Then
-                ret = ValidarPermissao(Comp.EnumPermissaoUAU.Acessar, "ALCOTEMERGENCIAL", _login)
+                ret = ValidarPermissao(Comp.EnumPermissaoUAU.Alteracao, "ALCOTEMERGENCIAL", _login)
                 If Not ret.Sucesso Then Return ret
             End If
             'Validação 5

@@ -362,7 +362,7 @@ Public Class Pedidos
         Dim oGerCotacao As New Comp.GerCotacao()
         Dim oGerItensPedidos As New Comp.GerItensPedidos()
         Dim listaIntencSuprimentosInfo As New List(Of Repositorio.IntencSuprimentosInfo)
-        Dim oGerAprovacoes As New Comp.GerAprovacoes
+        Dim oGerAprovacoes As New Comp.GerAprovacao
         Dim oRetorno As New Comp.ResultadoExecucao()
         Dim oGerItensSimuladosConf As New Comp.GerItensSimuladosConf()
         Dim numeroNovoPedido As New Comp.GerPedidos.InfoPedido()

@@ -1427,6 +1427,15 @@ Public Class EnumeradoresVenda
         GerarNovaParcela = 2
     End Enum
 
+    ''' <summary>
+    ''' TipoDesconto_cd of the scoring campaigns: 1 counts on-time instalments towards one total
+    ''' discount, 2 is the dynamic (successive) discount.
+    ''' </summary>
+    Public Enum TipoDescontoTotalOuSucessivo
+        Total = 1
+        Sucessivo = 2
+    End Enum
+
 #End Region
 
 

@@ -168,7 +168,7 @@ Partial Public Class GerBoleto
                     ' Reached only with at least one parcel. With an empty list the total is 0,
                     ' which already returned at the check above. The work of the first parcel
                     ' decides the permission.
-                    Dim validade As Talledex.UAU.Comp.Seguranca.ValidadePermissao = gerPermissoes.UsuarioPossuiPermissao(usuarioLogado, empresa, parcelas.Item(0).Obra, "VEBOLETOAVULSO", Talledex.UAU.Comp.EnumPermissaoUAU.Alterar)
+                    Dim validade As Talledex.UAU.Comp.Seguranca.ValidadePermissao = gerPermissoes.UsuarioPossuiPermissao(usuarioLogado, empresa, parcelas.Item(0).Obra, "VEBOLETOAVULSO", Talledex.UAU.Comp.EnumPermissaoUAU.Alteracao)
 
                     If validade.TemPermissao = False Then
                         Return validade.MensValidacao

@@ -80,7 +80,7 @@ Public Class GerCobrancaPix
                 End If
 
                 'Valida acesso da obra para o usuário
-                resultado = gerObras.VerificarUsuarioAcessoNaObra(usrAutenticado:=usrAutenticado, empresa:=parcela.Empresa, obra:=parcela.Obra)
+                resultado = gerObras.VerificarUsuarioAcessoNaObra(loginUsuario:=usrAutenticado, codigoEmpresa:=parcela.Empresa, codigoObra:=parcela.Obra)
                 ' resultado is now the object returned by the access check. Later failures modify
                 ' that object, and it is what the method returns on success.
                 If Not resultado.Sucesso Then Return resultado
@@ -133,9 +133,9 @@ Public Class GerCobrancaPix
                     Else
                         ' All installments of the proposal are loaded, including those not
                         ' payable, and then narrowed by the filter below.
-                        repPropostaParcela = gerPropostaVenda.ConsultarPropostaParcela(numProposta:=dadosPedidoCobrancaPix.Parcelas(0).NumeroVenda,
-                                                                                               orderPar:=UAUApplication.GerPropostaVenda.EnumOrderPropostaParcela.NumeroParcelaGeral,
-                                                                                               isFiltraParcelasAPagar:=False)
+                        repPropostaParcela = gerPropostaVenda.ConsultarPropostaParcela(NumProp_ppar:=dadosPedidoCobrancaPix.Parcelas(0).NumeroVenda,
+                                                                                               EnumOrderPropParc:=UAUApplication.GerPropostaVenda.EnumOrderPropostaParcela.NumParcGer,
+                                                                                               exibeParcelasRecebidas:=True)
                     End If
 
                 End If
@@ -254,11 +254,11 @@ Public Class GerCobrancaPix
             If dtoPedidoCobrancaPix.OrigemCobranca <> EnumeradoresVenda.OrigemRecebimento.Proposta Then
                 Using gerContasReceber As New GerContasReceber
                     Dim repContasVenda As New Repositorio.ContasReceber
-                    repContasVenda = gerContasReceber.ConsultarContasReceberPorChave(empresa:=parcela.Empresa,
-                                                                                      preParcela:=parcela.NumeroParcela,
-                                                                                      preParcelaGeral:=parcela.NumeroParcelaGeral, numVenda:=parcela.NumeroVenda,
-                                                                                      obra:=parcela.Obra,
-                                                                                      tipoParcela:=parcela.TipoParcela)
+                    repContasVenda = gerContasReceber.ConsultarContasReceberPorChave(codEmpresa:=parcela.Empresa,
+                                                                                      numParcela:=parcela.NumeroParcela,
+                                                                                      numParcelaGer:=parcela.NumeroParcelaGeral, numVenda:=parcela.NumeroVenda,
+                                                                                      codObra:=parcela.Obra,
+                                                                                      tipo:=parcela.TipoParcela)
 
                     If repContasVenda.Rowcount > 0 Then
                         parcela.ValorParcela = repContasVenda.Valor_Prc
@@ -271,7 +271,7 @@ Public Class GerCobrancaPix
             Using gerPessoas As New GerPessoas
                 Dim repPessoas As New Repositorio.Pessoas
 
-                repPessoas = gerPessoas.ConsultarPessoasPorChave(codigoPessoa:=parcela.ClienteParcela)
+                repPessoas = gerPessoas.ConsultarPessoasPorChave(Cod_Pes:=parcela.ClienteParcela)
 
                 If (repPessoas.RowCount > 0) Then
                     parcela.CpfCnpj = repPessoas.Cpf_pes
@@ -367,9 +367,9 @@ Public Class GerCobrancaPix
                         Using gerCReceber As New GerContasReceber
                             ' The receivable's own setting becomes the fallback when no charge
                             ' group link is found.
-                            numPadraoCobrancaPadrao = gerCReceber.ConsultarContasReceberPorChave(empresa:=CShort(parcela.Empresa), preParcela:=parcela.NumeroParcela,
-                                                        preParcelaGeral:=parcela.NumeroParcelaGeral, numVenda:=parcela.NumeroVenda,
-                                                        obra:=parcela.Obra, tipoParcela:=parcela.TipoParcela).NumPcb_prc
+                            numPadraoCobrancaPadrao = gerCReceber.ConsultarContasReceberPorChave(codEmpresa:=CShort(parcela.Empresa), numParcela:=parcela.NumeroParcela,
+                                                        numParcelaGer:=parcela.NumeroParcelaGeral, numVenda:=parcela.NumeroVenda,
+                                                        codObra:=parcela.Obra, tipo:=parcela.TipoParcela).NumPcb_prc
                         End Using
 
                         Dim repVinculos = ValidarVinculoParcelaGrupoCobrancaObra(empresa:=CInt(parcela.Empresa), obra:=parcela.Obra,
@@ -442,7 +442,7 @@ Public Class GerCobrancaPix
             dtoParmsVendaPendente.Empresa = empresa
             dtoParmsVendaPendente.Obra = obra
             dtoParmsVendaPendente.NumeroVenda = numVenda
-            dtoParmsVendaPendente.TipoValidacao = Talledex.UAU.Comp.EnTipoValidacao.Recebimento
+            dtoParmsVendaPendente.TipoValidacao = Talledex.UAU.Comp.EnTipoValidacao.Tudo
             dtoParmsVendaPendente.AdicionarChaveParcela(tipoPac, numParc, numParcGer)
 
             ' Pending maintenance on the sale blocks the charge before any restriction lookup is
@@ -457,7 +457,7 @@ Public Class GerCobrancaPix
 
             'Valida Restrição de Ocorrências para o cliente
             objetoComplemento = "pessoas " & cliente
-            If Not gerAnexo.ValidarRestOcorrenciaVinculo(UAUApplication.GerAnexo.EnumOcorrenciaRestricao.Recebimento, objetoComplemento, empresa, strMsg) Then
+            If Not gerAnexo.ValidarRestOcorrenciaVinculo(UAUApplication.GerAnexo.EnumOcorrenciaRestricao.BloqueiaRecebimentoDeParcela, objetoComplemento, empresa, strMsg) Then
                 temRestricoes = True
                 resultado.Sucesso = False
                 resultado.Mensagem = strMsg.ToString()
@@ -467,7 +467,7 @@ Public Class GerCobrancaPix
             'Valida Restrição de Ocorrências para venda
             If Not temRestricoes Then
                 objetoComplemento = "vendas " & numVenda & "-" & obra
-                If Not gerAnexo.ValidarRestOcorrenciaVinculo(UAUApplication.GerAnexo.EnumOcorrenciaRestricao.Recebimento, objetoComplemento, empresa, strMsg) Then
+                If Not gerAnexo.ValidarRestOcorrenciaVinculo(UAUApplication.GerAnexo.EnumOcorrenciaRestricao.BloqueiaRecebimentoDeParcela, objetoComplemento, empresa, strMsg) Then
                     temRestricoes = True
                     resultado.Sucesso = False
                     resultado.Mensagem = strMsg
@@ -481,7 +481,7 @@ Public Class GerCobrancaPix
                 ' gives "parcvenda 123-4-A01-P-0". The installment number comes before the
                 ' project, and the general number comes last.
                 objetoComplemento = "parcvenda " & numVenda & "-" & numParc & "-" & obra & "-" & tipoPac & "-" & numParcGer
-                If Not gerAnexo.ValidarRestOcorrenciaVinculo(UAUApplication.GerAnexo.EnumOcorrenciaRestricao.Recebimento, objetoComplemento, empresa, strMsg) Then
+                If Not gerAnexo.ValidarRestOcorrenciaVinculo(UAUApplication.GerAnexo.EnumOcorrenciaRestricao.BloqueiaRecebimentoDeParcela, objetoComplemento, empresa, strMsg) Then
                     temRestricoes = True
                     resultado.Sucesso = False
                     resultado.Mensagem = strMsg
@@ -613,12 +613,12 @@ Public Class GerCobrancaPix
                     If (dtoPedidoCobrancaPix.OrigemCobranca <> EnumeradoresVenda.OrigemRecebimento.Proposta) Then
                         Dim repContasReceber As New Repositorio.ContasReceber
 
-                        repContasReceber = gerContasReceber.ConsultarContasReceberPorChave(empresa:=parcela.Empresa,
-                                                                                       preParcela:=parcela.NumeroParcela,
-                                                                                       preParcelaGeral:=parcela.NumeroParcelaGeral,
+                        repContasReceber = gerContasReceber.ConsultarContasReceberPorChave(codEmpresa:=parcela.Empresa,
+                                                                                       numParcela:=parcela.NumeroParcela,
+                                                                                       numParcelaGer:=parcela.NumeroParcelaGeral,
                                                                                        numVenda:=parcela.NumeroVenda,
-                                                                                       obra:=parcela.Obra,
-                                                                                       tipoParcela:=parcela.TipoParcela)
+                                                                                       codObra:=parcela.Obra,
+                                                                                       tipo:=parcela.TipoParcela)
 
                         parcela.DataProrrogacaoParcela = repContasReceber.DataPror_Prc
                     End If
@@ -665,7 +665,7 @@ Public Class GerCobrancaPix
                             ' returned is the last installment's check.
                             resultadoExecucao = gerAlcada.ValidaAlcadaUsuario(parcela.Empresa, parcela.Obra,
                                                                                         String.Empty, String.Empty, percentualMaiorDesconto,
-                                                                                        usuarioLogado, UAUApplication.GerAlcada.EnumTipoAlcada.AlcadaDescontoParaQuitar, 0)
+                                                                                        usuarioLogado, UAUApplication.GerAlcada.EnumTipoAlcada.DescontoEmRecebimentoDeParcelas, 0)
                         End Using
 
                         If Not resultadoExecucao.Sucesso Then

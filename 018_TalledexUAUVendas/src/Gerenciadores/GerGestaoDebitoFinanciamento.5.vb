@@ -223,7 +223,7 @@ Namespace Gerenciadores
                 paramsValidacao.Empresa = paramsDto.EmpresaVendaDestino
                 paramsValidacao.Obra = paramsDto.ObraVendaDestino
                 paramsValidacao.NumeroVenda = paramsDto.NumeroVendaDestino
-                paramsValidacao.TipoValidacao = Talledex.UAU.Comp.EnTipoValidacao.enVPValidaVendaProposta
+                paramsValidacao.TipoValidacao = Talledex.UAU.Comp.EnTipoValidacao.Tudo
 
                 Dim resultadoValidacao = gerVenda.VendaHistPendente(paramsValidacao)
 

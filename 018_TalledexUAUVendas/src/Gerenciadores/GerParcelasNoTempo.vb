@@ -823,10 +823,10 @@ WHERE  Empresa_prc = {4}
                                         ContasReceber.ColumnNames.NumVend_prc)
                 StrBuilder.AppendLine()
                 StrBuilder.AppendFormat("WHERE VendaHist.DataMnt_vhist <= {0}", _
-                                        ContasReceber.ColumnNames.DataVisao_prc)
+                                        ReceberRecebidaParcelas.ColumnNames.DataVisao_prc)
                 StrBuilder.AppendLine()
                 StrBuilder.AppendFormat("   AND VendaHist.DataCad_vhist >= {0}", _
-                                        ContasReceber.ColumnNames.DataCadastro_prc)
+                                        ReceberRecebidaParcelas.ColumnNames.DataCadastro_prc)
                 StrBuilder.AppendLine()
                 StrBuilder.AppendFormat("   AND VendaHist.Empresa_vhist = {0}", _
                                         EOarray(0))
@@ -886,7 +886,7 @@ WHERE  Empresa_prc = {4}
                 StrBuilder.AppendFormat("   AND Vendas.Obra_ven = '{0}'", EOarray(1))
                 StrBuilder.AppendLine()
                 StrBuilder.AppendFormat("   AND Vendas.Data_ven <= '{0}'", infoParametros.DataVisao_rrcp.ToString("MM/dd/yyyy"))
-                StrBuilder.AppendFormat(" AND ({0} IS NULL OR {1} = 0)", ContasReceber.ColumnNames.Empresa_prc, ContasReceber.ColumnNames.FechouVenda_prc)
+                StrBuilder.AppendFormat(" AND ({0} IS NULL OR {1} = 0)", ContasReceber.ColumnNames.Empresa_prc, ReceberRecebidaParcelas.ColumnNames.FechouVenda_prc)
                 StrBuilder.AppendLine()
                 StrBuilder.AppendLine("UNION ALL")
                 StrBuilder.AppendLine("SELECT Empresa_vrec, Obra_vrec, Num_vrec")
@@ -909,7 +909,7 @@ WHERE  Empresa_prc = {4}
                 StrBuilder.AppendLine("  AND VendasRecebidas.Status_VRec = 3 ")
                 StrBuilder.AppendFormat("   AND VendasRecebidas.Data_VRec <= '{0}'", infoParametros.DataVisao_rrcp.ToString("MM/dd/yyyy"))
                 StrBuilder.AppendLine()
-                StrBuilder.AppendFormat("  AND ({0} IS NULL OR {1} = 0)", ContasReceber.ColumnNames.Empresa_prc, ContasReceber.ColumnNames.FechouVenda_prc)
+                StrBuilder.AppendFormat("  AND ({0} IS NULL OR {1} = 0)", ContasReceber.ColumnNames.Empresa_prc, ReceberRecebidaParcelas.ColumnNames.FechouVenda_prc)
                 StrBuilder.AppendLine()
                 StrBuilder.AppendLine("UNION ALL")
                 StrBuilder.AppendLine("SELECT Empresa_vhist, Obra_vhist, NumVend_vhist")
@@ -936,7 +936,7 @@ WHERE  Empresa_prc = {4}
                 StrBuilder.AppendFormat("   AND DataVen_vhist <= '{0}'", infoParametros.DataVisao_rrcp.ToString("MM/dd/yyyy"))
                 StrBuilder.AppendLine()
                 StrBuilder.AppendLine("   AND Empresa_ven IS NULL")
-                StrBuilder.AppendFormat("   AND ( {0} IS NULL OR {1} = 0)", ContasReceber.ColumnNames.Empresa_prc, ContasReceber.ColumnNames.FechouVenda_prc)
+                StrBuilder.AppendFormat("   AND ( {0} IS NULL OR {1} = 0)", ContasReceber.ColumnNames.Empresa_prc, ReceberRecebidaParcelas.ColumnNames.FechouVenda_prc)
 
                 prmRetorno = parametros.ExecuteSql(StrBuilder.ToString)
 

@@ -755,7 +755,7 @@ Public Class GerPedidoRecebimentoCartao
                     Dim resultadoAlcada As New Comp.ResultadoExecucao
 
                     Using alcada As New Comp.GerAlcada()
-                        resultadoAlcada = alcada.ValidaAlcadaUsuario(dtoPedido.Empresa, dtoPedido.Obra, String.Empty, String.Empty, percDesconto, usuarioLogado, Comp.GerAlcada.EnumTipoAlcada.Parcelas_Reajustadas, 0)
+                        resultadoAlcada = alcada.ValidaAlcadaUsuario(dtoPedido.Empresa, dtoPedido.Obra, String.Empty, String.Empty, percDesconto, usuarioLogado, Comp.GerAlcada.EnumTipoAlcada.DescontoEmRecebimentoDeParcelas, 0)
                     End Using
                     If Not resultadoAlcada.Sucesso Then
                         Return resultadoValidacao
@@ -979,7 +979,7 @@ Public Class GerPedidoRecebimentoCartao
                 End If
                 ' All installments of the proposal are loaded once here and filtered for each item
                 ' below.
-                mPropostaParcela = gerPropostas.ConsultarPropostaParcela(dtoPedido.Parcelas(0).NumeroDaVenda, Comp.GerPropostaVenda.EnumOrderPropostaParcela.Parcela, False)
+                mPropostaParcela = gerPropostas.ConsultarPropostaParcela(dtoPedido.Parcelas(0).NumeroDaVenda, Comp.GerPropostaVenda.EnumOrderPropostaParcela.NumParc, False)
             End If
 
             Using gerContasReceber As Comp.GerContasReceber = New Comp.GerContasReceber()
@@ -1097,13 +1097,13 @@ Public Class GerPedidoRecebimentoCartao
             parms.Obra = obra
             parms.NumeroVenda = numVenda
             parms.IsGeraBoleto = True
-            parms.TipoValidacao = Comp.EnTipoValidacao.Boleto
+            parms.TipoValidacao = Comp.EnTipoValidacao.Tudo
             If Not gerVenda.VendaHistPendente(parms).Pendente Then
 
                 achouErro = False
                 'Cliente
                 chave = "PESSOAS " & cliente
-                If Not gerAnexo.ValidarRestOcorrenciaVinculo(Comp.GerAnexo.EnumOcorrenciaRestricao.Venda, chave, empresa, msg) Then
+                If Not gerAnexo.ValidarRestOcorrenciaVinculo(Comp.GerAnexo.EnumOcorrenciaRestricao.BloqueiaLocacaoVendaObjeto, chave, empresa, msg) Then
                     achouErro = True
                     resultadoOcorrencia.Sucesso = False
                     resultadoOcorrencia.Mensagem = msg.ToString
@@ -1113,7 +1113,7 @@ Public Class GerPedidoRecebimentoCartao
                 If Not achouErro Then
                     'Venda
                     chave = "VENDAS " & numVenda & "-" & obra
-                    If Not gerAnexo.ValidarRestOcorrenciaVinculo(Comp.GerAnexo.EnumOcorrenciaRestricao.Venda, chave, empresa, msg) Then
+                    If Not gerAnexo.ValidarRestOcorrenciaVinculo(Comp.GerAnexo.EnumOcorrenciaRestricao.BloqueiaLocacaoVendaObjeto, chave, empresa, msg) Then
                         achouErro = True
                         resultadoOcorrencia.Sucesso = False
                         resultadoOcorrencia.Mensagem = msg
@@ -1125,7 +1125,7 @@ Public Class GerPedidoRecebimentoCartao
                 If Not achouErro Then
                     ' The installment key is sale-installment-obra-type-general installment.
                     chave = "PARCVENDA " & numVenda & "-" & numParc & "-" & obra & "-" & tipoPac & "-" & numParcGer
-                    If Not gerAnexo.ValidarRestOcorrenciaVinculo(Comp.GerAnexo.EnumOcorrenciaRestricao.Venda, chave, empresa, msg) Then
+                    If Not gerAnexo.ValidarRestOcorrenciaVinculo(Comp.GerAnexo.EnumOcorrenciaRestricao.BloqueiaLocacaoVendaObjeto, chave, empresa, msg) Then
                         achouErro = True
                         resultadoOcorrencia.Sucesso = False
                         resultadoOcorrencia.Mensagem = msg

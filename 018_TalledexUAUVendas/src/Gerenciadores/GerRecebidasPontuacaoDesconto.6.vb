@@ -35,7 +35,7 @@ Namespace Gerenciadores
             ' An instalment already returned after scoring never scores again. The match needs all
             ' six key fields to be equal.
             If parcelasDevolvidasJaPontuaram.Any(Function(x) (x.Empresa_pcd = parcela.Empresa And x.Obra_pcd = parcela.Obra _
-                                                And x.NumVend_pcd = parcela.NumVenda And x.NumPar_pcd = parcela.NumParc _
+                                                And x.NumVend_pcd = parcela.NumVenda And x.NumParc_pcd = parcela.NumParc _
                                                 And x.Tipo_pcd = parcela.TipoParc And x.NumParcGer_pcd = parcela.NumParcGer)) Then
                 parcela.ProcessarCampanhaDeDesconto = False
                 parcelaPontua = False
@@ -207,7 +207,7 @@ Namespace Gerenciadores
             End If
 
             If parcelasDevolvidasJaPontuaram.Any(Function(x) (x.Empresa_pcd = parcela.Empresa And x.Obra_pcd = parcela.Obra _
-                                                And x.NumVend_pcd = parcela.NumVenda And x.NumPar_pcd = parcela.NumParc _
+                                                And x.NumVend_pcd = parcela.NumVenda And x.NumParc_pcd = parcela.NumParc _
                                                 And x.Tipo_pcd = parcela.TipoParc And x.NumParcGer_pcd = parcela.NumParcGer)) Then
                 parcela.ProcessarCampanhaDeDesconto = False
                 parcelaPontua = False
@@ -341,7 +341,7 @@ Namespace Gerenciadores
                 ' Uses the same six-field match as the scoring checks; an empty list means False.
                 If listaParcelasDevolvidasVenda.Count = 0 Then Return False
                 Return listaParcelasDevolvidasVenda.Any(Function(x) (x.Empresa_pcd = parcela.Empresa And x.Obra_pcd = parcela.Obra _
-                                                And x.NumVend_pcd = parcela.NumVenda And x.NumPar_pcd = parcela.NumParc _
+                                                And x.NumVend_pcd = parcela.NumVenda And x.NumParc_pcd = parcela.NumParc _
                                                 And x.Tipo_pcd = parcela.TipoParc And x.NumParcGer_pcd = parcela.NumParcGer))
             Catch ex As Exception
                 Return False

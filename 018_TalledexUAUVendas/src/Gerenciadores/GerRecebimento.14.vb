@@ -292,7 +292,7 @@ Partial Public Class GerRecebimento
         Try
             Dim rsTaxaInfo As New TaxaBoletoInfo
             Dim rsTaxa As New TaxaBoleto
-            Dim gerBoleto As New GerBoleto
+            Dim gerBoleto As New Talledex.UAU.Comp.Boletos.GerBoleto
             Dim sql As String
             If valorTaxa > 0 Then
                 ' CShort raises an overflow when empresa is outside the Short range.

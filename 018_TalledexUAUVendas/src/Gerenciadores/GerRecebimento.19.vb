@@ -189,7 +189,7 @@ Namespace Gerenciadores
                 ' Nothing is built unless the surcharge action is to abate following instalments
                 ' through financial control, the first instalment's surcharge is positive, and a
                 ' bank and account are set. In that case an empty string is returned.
-                If Not DTOAssistenteRecebimento.AcaoValorAcrescimoRecebido = EnumeradoresBoleto.AcaoValorAcrescimo.ABATER_PROXIMAS_PARCELAS_APROPRIANDO_NO_CONTROLE_FINANCEIRO OrElse
+                If Not DTOAssistenteRecebimento.AcaoValorAcrescimoRecebido = EnumeradoresBoleto.AcaoValorAcrescimo.GerarControleFinanceiro OrElse
                     DTOAssistenteRecebimento.Parcelas(0).ValorDoAcrescimo <= 0 OrElse
                     ((MetodosGerais.Dbl(DTOAssistenteRecebimento.Banco) = 0) OrElse (String.IsNullOrWhiteSpace(DTOAssistenteRecebimento.Conta))) Then
                     Return String.Empty

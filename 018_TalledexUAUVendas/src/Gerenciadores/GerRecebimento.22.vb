@@ -328,7 +328,7 @@ Namespace Gerenciadores
                                     ' Only the contasAReceber origin adjusts CAPsParcela and
                                     ' records a receipt; every other origin records against a
                                     ' proposal.
-                                    If dadosRecebimento.OrigemRecebimento = Vendas.DTOs.Recebimento.OrigemRecebimento.contasAReceber Then
+                                    If dadosRecebimento.OrigemRecebimento = Enumeradores.EnumeradoresVenda.OrigemRecebimento.Venda Then
                                         parcela.ParcelaOrig.CAPsParcela = AjustaCAPReceitaSecuritizacao(dadosRecebimento.Empresa, parcela.ParcelaOrig)
                                         GravarRecebePgtoDiv(numRecebimento, dadosRecebimento, parcela.ParcelaOrig, tempRecebParcialDiv, recebimento, formasPgto)
                                     Else

@@ -86,7 +86,7 @@ Namespace Gerenciadores
                     oResult.AddMensagem("O valor do lançamento deve ser maior que 0.")
                 End If
 
-                If CType(oGerCategoria.ConsultarCAP(Cap, 0, EnumStatus.Ativo).DefaultView, UAUADODB.RecordsetClass).EOF Then
+                If CType(oGerCategoria.ConsultarCAP(Cap, 0, EnumStatus.Ativos).DefaultView, UAUADODB.RecordsetClass).EOF Then
                     oResult.AddMensagem("O CAP " & Cap & " não está cadastrado ou não está ativo.")
                 End If
 
@@ -102,7 +102,7 @@ Namespace Gerenciadores
                         oResult.AddMensagem(oResultFech.Mensagem)
                     End If
 
-                    oResultFech = oGerAlcada.ValidaAlcadaUsuario(Empresa, Obra, "", "", dblValortaxa, Login, GerAlcada.EnumTipoAlcada.AreaEntradaSaida, 0)
+                    oResultFech = oGerAlcada.ValidaAlcadaUsuario(Empresa, Obra, "", "", dblValortaxa, Login, GerAlcada.EnumTipoAlcada.ControleFinanceiroSaidas, 0)
 
                     If oResultFech.Sucesso = False Then
                         oResult.AddMensagem(oResultFech.Mensagem)

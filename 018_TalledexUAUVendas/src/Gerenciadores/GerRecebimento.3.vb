@@ -73,7 +73,7 @@ Partial Public Class GerRecebimento
                             dtoManutencoes.Empresa = dtoRecebimentoSimplificado.Empresa
                             dtoManutencoes.Obra = DTORecebimentoParcela.Obra
                             dtoManutencoes.NumeroVenda = DTORecebimentoParcela.NumeroContrato
-                            dtoManutencoes.TipoValidacao = Talledex.UAU.Comp.EnTipoValidacao.ValidacaoGeral
+                            dtoManutencoes.TipoValidacao = Talledex.UAU.Comp.EnTipoValidacao.Tudo
                             ' If the sale has pending maintenance under the general validation
                             ' type, the receipt is blocked for every installment of that sale.
                             Dim result = gerVenda.VendaHistPendente(dtoManutencoes)
@@ -392,7 +392,7 @@ Partial Public Class GerRecebimento
                             dtoManutencoes.Empresa = DTOAssistenteRecebimento.Empresa
                             dtoManutencoes.Obra = DTORecebimentoParcela.Obra
                             dtoManutencoes.NumeroVenda = DTORecebimentoParcela.NumVenda
-                            dtoManutencoes.TipoValidacao = EnTipoValidacao.ValidacaoGeral
+                            dtoManutencoes.TipoValidacao = EnTipoValidacao.Tudo
                             Dim result = GerVenda.VendaHistPendente(dtoManutencoes)
 
                             If result.Pendente Then

@@ -185,7 +185,7 @@ Namespace Gerenciadores
         Private Sub DefinirAcaoDoValorDoAcrescimo(ByRef DTO As DTOAssistenteRecebimento, nomeTabelaRetornoCobranca As String)
 
             Select Case DTO.AcaoValorAcrescimoRecebido
-                Case Comp.EnumeradoresBoleto.AcaoValorAcrescimo.DeixarCamposDoAcrescimoSomenteLeitura
+                Case Comp.EnumeradoresBoleto.AcaoValorAcrescimo.AcrescimoParcela
                     Dim parcela As DTORecebimentoParcela
                     ' Only installments with a positive surcharge get ValorAcrescimoLanc. The
                     ' others keep their current value.
@@ -194,7 +194,7 @@ Namespace Gerenciadores
                             parcela.ValorAcrescimoLanc = parcela.ValorDoAcrescimo
                         End If
                     Next
-                Case Comp.EnumeradoresBoleto.AcaoValorAcrescimo.SubtrairValorDoAcrescimoDoValorDoRecebimento
+                Case Comp.EnumeradoresBoleto.AcaoValorAcrescimo.GerarControleFinanceiro
                     AtualizarValorLiquidacaoGerarControleFinanceiro(DTO, nomeTabelaRetornoCobranca)
             End Select
 

@@ -84,7 +84,7 @@ Namespace Gerenciadores
                 ocorrencia = $"VENDAS {numVenda}-{obra}"
                 ' CInt throws if empresa is not numeric, and the exception is rethrown to the
                 ' caller.
-                If Not objGerAnexo.ValidarRestOcorrenciaVinculo(GerAnexo.EnumOcorrenciaRestricao.Venda, ocorrencia, CInt(empresa), descricao) Then
+                If Not objGerAnexo.ValidarRestOcorrenciaVinculo(GerAnexo.EnumOcorrenciaRestricao.BloqueiaLocacaoVendaObjeto, ocorrencia, CInt(empresa), descricao) Then
                     mens.AppendFormat(", Obra: {0}, Venda: {1}", obra, numVenda).AppendLine
                     mens.AppendLine("Motivo: A venda possui bloqueio.")
                     mens.AppendLine(descricao)
@@ -97,7 +97,7 @@ Namespace Gerenciadores
                     .Empresa = empresa
                     .Obra = obra
                     .NumeroVenda = numVenda
-                    .TipoValidacao = Talledex.UAU.Comp.EnTipoValidacao.HistoricoPendente
+                    .TipoValidacao = Talledex.UAU.Comp.EnTipoValidacao.Tudo
                 End With
 
                 If objGerVenda.VendaHistPendente(dtoConfVenda).Pendente Then
@@ -121,7 +121,7 @@ Namespace Gerenciadores
                 ' descricao is passed ByRef, so it is cleared to keep text from the sale check out
                 ' of the client message.
                 descricao = String.Empty
-                If Not objGerAnexo.ValidarRestOcorrenciaVinculo(GerAnexo.EnumOcorrenciaRestricao.Venda, ocorrencia, 0, descricao) Then
+                If Not objGerAnexo.ValidarRestOcorrenciaVinculo(GerAnexo.EnumOcorrenciaRestricao.BloqueiaLocacaoVendaObjeto, ocorrencia, 0, descricao) Then
                     mens.AppendFormat(", Obra: {0}, Venda: {1}, Cliente: {2}", obra, numVenda, cliente).AppendLine
                     mens.AppendLine("Motivo: O cliente da venda possui bloqueio.")
                     mens.AppendLine(descricao)

@@ -275,7 +275,7 @@ Partial Public Class GerRecebimento
                 varRecebimento = $"PARCVENDA {parcela.NumeroContrato}-{parcela.NumParc}-{parcela.Obra}-{parcela.TipoParc}-{parcela.NumParcGer}"
 
                 ' The first blocked parcel ends the check; motivoBloqueio is filled by the call.
-                If Not anexos.ValidarRestOcorrenciaVinculo(GerAnexo.EnumOcorrenciaRestricao.Recebimento, varRecebimento, empresa, motivoBloqueio) Then
+                If Not anexos.ValidarRestOcorrenciaVinculo(GerAnexo.EnumOcorrenciaRestricao.BloqueiaRecebimentoDeParcela, varRecebimento, empresa, motivoBloqueio) Then
 
                     mensagem.AppendFormat($", Obra: {obra}, Venda: {numVenda}, Nº parcela: {parcela.NumParc}, Tipo: {parcela.TipoParc}, Nº parcela geral: {parcela.NumParcGer}").AppendLine()
                     mensagem.AppendLine($"Motivo: A parcela possui bloqueio.")

@@ -393,7 +393,7 @@ Namespace Gerenciadores
                 sql.Append(String.Format(" ,  {0} ", 1))
                 sql.Append(String.Format(" ,  {0} ", numControle))
                 sql.Append(String.Format(" , '{0}' ", Replace(DTOAssistenteRecebimento.Parcelas(0).Obra, "'", "''")))
-                sql.Append(String.Format(" ,  {0} ", MetodosGerais.FormatarDataBD(DTOAssistenteRecebimento.DataCreditoIntermediarioDigital, tratarNull:=False)))
+                sql.Append(String.Format(" ,  {0} ", MetodosGerais.FormatarDataBD(DTOAssistenteRecebimento.DataCreditoIntermediarioDigital)))
                 sql.Append(String.Format(" , '{0}' ", Replace(DTOAssistenteRecebimento.UsuarioLogado, "'", "''")))
                 ' Str always writes a period as the decimal point, whatever the culture, so the
                 ' number stays a valid SQL literal. It prefixes positive numbers with a space, so
@@ -401,13 +401,13 @@ Namespace Gerenciadores
                 sql.Append(String.Format(" ,  {0} ", Str(DTOAssistenteRecebimento.Parcelas(0).ValorTaxaBolIntermediario)))
                 sql.Append(String.Format(" ,  '{0}' ", Replace(cobrancaInfo.CodCategFinan_idc, "'", "''")))
                 sql.Append(String.Format(" ,  '{0}' ", Replace(cobrancaInfo.CapTarifa_idc, "'", "''")))
-                sql.Append(String.Format(" ,  {0} ", MetodosGerais.FormatarDataBD(CDate("01/" & Format(DTOAssistenteRecebimento.DataCreditoIntermediarioDigital, "MM/yyyy")), tratarNull:=False)))
+                sql.Append(String.Format(" ,  {0} ", MetodosGerais.FormatarDataBD(CDate("01/" & Format(DTOAssistenteRecebimento.DataCreditoIntermediarioDigital, "MM/yyyy")))))
                 sql.Append("  , '000' ")
                 sql.Append("  , 'Débito C/C' ")
                 sql.Append("  ,  'Tarifa de operação do recebimento do intermediário digital. Nosso N.º do boleto: " & Replace(DTOAssistenteRecebimento.SeuNumeroBoleto, "'", "''") & "'")
                 sql.Append(String.Format(" ,  {0} ", 0))
                 sql.Append(String.Format(" ,  {0} ", 0))
-                sql.Append(String.Format(" ,  {0} ", MetodosGerais.FormatarDataBD(Date.Now, tratarNull:=True)))
+                sql.Append(String.Format(" ,  {0} ", MetodosGerais.FormatarDataBD(Date.Now)))
                 sql.Append(String.Format(" ,  {0} ", 0))
                 sql.Append(String.Format(" ,  {0} ", 0))
                 ' ClienteVenda_es is written as NULL explicitly.

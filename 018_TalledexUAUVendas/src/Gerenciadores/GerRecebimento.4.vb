@@ -233,7 +233,7 @@ Partial Public Class GerRecebimento
                                 ' Obra names are compared in upper case, so a different letter
                                 ' case does not count as a different obra.
                                 If obraPossuiPermissao.ToUpper <> linhaParcela.Obra.ToUpper Then
-                                    Dim resultadoPermissao As ResultadoExecucao = objPermissoes.UsuarioPossuiPermissao(DTOAssistenteRecebimento.UsuarioLogado, DTOAssistenteRecebimento.Empresa, linhaParcela.Obra, "FIDESCONTO", EnumPermissaoUAU.ConcederPermissão)
+                                    Dim resultadoPermissao As ResultadoExecucao = objPermissoes.UsuarioPossuiPermissao(DTOAssistenteRecebimento.UsuarioLogado, DTOAssistenteRecebimento.Empresa, linhaParcela.Obra, "FIDESCONTO", EnumPermissaoUAU.Autorizacao_Aprovacao)
                                     If resultadoPermissao.TemPermissao = False Then
                                         'Não possui permissão para aplicar desconto na obra informada!
                                         resultadoValidacao.AddMensagem("[" & DTOAssistenteRecebimento.Empresa & "]-[" & linhaParcela.Obra & "]-[" & linhaParcela.NumVenda & "]-[" & linhaParcela.NumParc & "]-[" & linhaParcela.NumParcGer & "]-[" & linhaParcela.TipoParc & "] O usuário não tem permissão para aplicar desconto nessa Obra!")
@@ -310,7 +310,7 @@ Partial Public Class GerRecebimento
                             'Verifica permissão para aplicar desconto
                             Using objPermissoes As New GerPermissoes
                                 If obraPossuiPermissao.ToUpper <> linhaParcela.Obra.ToUpper Then
-                                    Dim resultadoPermissao As ResultadoExecucao = objPermissoes.UsuarioPossuiPermissao(DTOAssistenteRecebimento.UsuarioLogado, DTOAssistenteRecebimento.Empresa, linhaParcela.Obra, "FIDESCONTO", EnumPermissaoUAU.ConcederPermissão)
+                                    Dim resultadoPermissao As ResultadoExecucao = objPermissoes.UsuarioPossuiPermissao(DTOAssistenteRecebimento.UsuarioLogado, DTOAssistenteRecebimento.Empresa, linhaParcela.Obra, "FIDESCONTO", EnumPermissaoUAU.Autorizacao_Aprovacao)
                                     If resultadoPermissao.TemPermissao = False Then
                                         'Não possui permissão para aplicar desconto na obra informada!
                                         resultadoValidacao.AddMensagem("[" & DTOAssistenteRecebimento.Empresa & "]-[" & linhaParcela.Obra & "]-[" & linhaParcela.NumVenda & "]-[" & linhaParcela.NumParc & "]-[" & linhaParcela.NumParcGer & "]-[" & linhaParcela.TipoParc & "] O usuário não tem permissão para aplicar desconto nessa Obra!")

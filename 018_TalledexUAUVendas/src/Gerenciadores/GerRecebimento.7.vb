@@ -89,7 +89,7 @@ Namespace Gerenciadores
                         ' This is checked before the current instalment is recorded. Exactly one
                         ' row to receive marks the proposal as received.
                         If rs.RecordCount = 1 Then
-                            Call propostaVenda.AlterarStatusPropostaVenda(GerPropostaVenda.EnumStatusProposta.RECEBIDO, rs.Fields("NumProp_ppar").Value)
+                            Call propostaVenda.AlterarStatusPropostaVenda(GerPropostaVenda.EnumStatusProposta.Quitada, rs.Fields("NumProp_ppar").Value)
                         End If
                     End If
 

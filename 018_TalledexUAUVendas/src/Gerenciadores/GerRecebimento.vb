@@ -56,7 +56,7 @@ Namespace Gerenciadores
                     .DataDeCorrecao = dtoRecebimentoSimplificado.DataCalculo
                     .RecebimentoAntecipado = dtoRecebimentoSimplificado.Antecipacao
                     .OrigemRecebimento = dtoRecebimentoSimplificado.OrigemRecebimento
-                    .MotivoExclusaoBoleto = EnumeradoresBoleto.OcorrenciaExclusaoBoleto.Recebimento
+                    .MotivoExclusaoBoleto = EnumeradoresBoleto.OcorrenciaExclusaoBoleto.RecebimentoDeParcelas
                     .NumeroPedido = dtoRecebimentoSimplificado.NumeroPedido
                     .VincularNovaParcelaNoPedido = dtoRecebimentoSimplificado.VincularNovaParcelaNoPedido
                     .CategControleFinancDeposito = dtoRecebimentoSimplificado.CategControleFinancDeposito
@@ -88,7 +88,7 @@ Namespace Gerenciadores
                             Select(Function(parcelas) parcelas)
                         Dim sqlFilterString As String = String.Empty
                         sqlFilterString = " AND ("
-                        If dtoRecebimento.OrigemRecebimento = Enumeradores.OrigemRecebimento.ContasReceber Then
+                        If dtoRecebimento.OrigemRecebimento = Enumeradores.EnumeradoresVenda.OrigemRecebimento.Venda Then
                             For Each linha As DTOs.Recebimento.DTORecebimentoParcelaSimplificada In parcela
                                 ' Each installment is matched by number, general number and type.
                                 ' Single quotes in the type are doubled so the SQL literal stays
@@ -109,7 +109,7 @@ Namespace Gerenciadores
 
                         Dim dataTablePagtoParc As DataTable
                         Dim fisc As String
-                        If dtoRecebimento.OrigemRecebimento = Enumeradores.OrigemRecebimento.ContasReceber Then
+                        If dtoRecebimento.OrigemRecebimento = Enumeradores.EnumeradoresVenda.OrigemRecebimento.Venda Then
                             ' Busca as parcelas reajustadas e filtro aplicado
                             dataTablePagtoParc = gerVenda.RetornarParcelasReajustadasVenda(dtoRecebimento.Empresa, chaveObraContratoArray(0), chaveObraContratoArray(1), False,
                                                                                        False, False, True, dtoRecebimentoSimplificado.DataCalculo, dtoRecebimentoSimplificado.DataCalculo,

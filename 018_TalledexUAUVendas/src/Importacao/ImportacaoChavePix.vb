@@ -25,7 +25,7 @@ Public Class ImportacaoChavePix : Implements IDisposable
             ' This must run before ValidarLayoutColunasDoRs, which reads _camposChavePix.
             _camposChavePix = RetornarColunasExcelChavePix()
 
-            rs = ger.CarregarRsExcel(caminho, "", "", "*", "", 1)
+            rs = ger.CarregarRsExcelSemDriverEx(caminho, "", "*", "", 1)
 
             If Not ValidarLayoutColunasDoRs(rs) Then
                 ret.Mensagem = "As colunas do arquivo não estão definidas conforme o modelo esperado."
@@ -228,7 +228,7 @@ Public Class ImportacaoChavePix : Implements IDisposable
     End Function
 
     Public Function GerarModeloExcelChavesPix(caminho As String) As ResultadoExecucao
-        Dim planilha As New Planilha()
+        Dim planilha As New Talledex.UAU.Comp.Utilitarios.Excel.Planilha()
         Dim arquivo As New ArquivoExcel()
 
         Try

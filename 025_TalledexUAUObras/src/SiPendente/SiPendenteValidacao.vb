@@ -91,7 +91,7 @@ Namespace SiPendente
         ''' Balance scope used by Validar. mes is the requested month only, geral is all months, and
         ''' antecipado is the requested month and later. transferirSemVerificarVerbaNoDestino skips
         ''' loading the balance.
-        ''' obra (-1) leaves the scope to the work's own setting, as Validar does for any negative value.
+        ''' obra (-1), like Indefinido, leaves the scope to the work's own setting, as Validar does for any negative value.
         ''' </summary>
         Public Enum EnUtilizacaoVerba
             mes = 0
@@ -99,6 +99,7 @@ Namespace SiPendente
             antecipado = 2
             transferirSemVerificarVerbaNoDestino = 3
             obra = -1
+            Indefinido = -1
         End Enum
 
         ''' <summary>

@@ -20,7 +20,7 @@ Namespace AcompanhamentoContratoVenda
             Try
                 Dim err As String = ""
                 If request.Empresa <> 0 Then
-                    CType(objOperacoesEmpresa.Where, Repositorio._Empresas.EmpresasWhere).Codigo_emp.Value = request.Empresa
+                    CType(objOperacoesEmpresa.Where, Repositorio._Empresas.WhereClause).Codigo_emp.Value = request.Empresa
                     objOperacoesEmpresa.Query.Load("AND")
 
                     If objOperacoesEmpresa.RowCount = 0 Then
@@ -30,7 +30,7 @@ Namespace AcompanhamentoContratoVenda
                 End If
 
                 If request.Obra <> "" Then
-                    CType(objOperacoesObras.Where, Repositorio._Obras.ObrasWhere).Cod_obr.Value = request.Obra
+                    CType(objOperacoesObras.Where, Repositorio._Obras.WhereClause).Cod_obr.Value = request.Obra
                     objOperacoesObras.Query.Load("AND")
 
                     If objOperacoesObras.RowCount = 0 Then
@@ -40,7 +40,7 @@ Namespace AcompanhamentoContratoVenda
                 End If
 
                 If request.Responsavel IsNot Nothing Then
-                    CType(vOperacoesPessoas.Where, Repositorio._Pessoas.PessoasWhere).Cod_pes.Value = request.Responsavel
+                    CType(vOperacoesPessoas.Where, Repositorio._Pessoas.WhereClause).Cod_pes.Value = request.Responsavel
                     vOperacoesPessoas.Query.Load("AND")
 
                     If vOperacoesPessoas.RowCount = 0 Then
@@ -57,7 +57,7 @@ Namespace AcompanhamentoContratoVenda
                 End If
 
                 If request.Motorista IsNot Nothing Then
-                    CType(vOperacoesPessoas.Where, Repositorio._Pessoas.PessoasWhere).Cod_pes.Value = request.Motorista
+                    CType(vOperacoesPessoas.Where, Repositorio._Pessoas.WhereClause).Cod_pes.Value = request.Motorista
                     vOperacoesPessoas.Query.Load("AND")
 
                     If vOperacoesPessoas.RowCount = 0 Then

@@ -360,7 +360,7 @@ Namespace Anexo
         Public Function AnexarBase64Imagem(request As AnexarBase64ImagemRequest) As IHttpActionResult
 
             Dim arquivosService As New ArquivosService()
-            Dim arquivo As New Arquivo
+            Dim arquivo As New Talledex.UAU.Geral.AppService.Integracao.Armazenamento.Entidade.Arquivo
             Try
                 arquivo.bytes = Convert.FromBase64String(request.arquivo)
                 arquivo.Identificador = request.identificador
@@ -540,7 +540,7 @@ Namespace Anexo
             Try
 
                 Dim arquivosService As New ArquivosService()
-                Dim arquivos As New Arquivo
+                Dim arquivos As New Talledex.UAU.Geral.AppService.Integracao.Armazenamento.Entidade.Arquivo
                 Dim textoMensagemException As New StringBuilder
 
                 For Each item As UAUApi.Models.Anexo.EstruturaAnexoBase64 In request.lista_arquivos
@@ -580,7 +580,7 @@ Namespace Anexo
             Try
 
                 Dim serviceArq As New ArquivosService()
-                Dim arquivos As New Arquivo
+                Dim arquivos As New Talledex.UAU.Geral.AppService.Integracao.Armazenamento.Entidade.Arquivo
                 Dim dirs As List(Of IArquivo) = serviceArq.ObterEstruturaDiretorios(diretorio.Caminho, diretorio.Origem, False)
 
                 Return Ok(dirs)

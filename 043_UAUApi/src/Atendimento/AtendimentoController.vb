@@ -71,12 +71,12 @@ Namespace Atendimento
                 Select Case request.tipo_bol
                     Case tPostBoletosGeradosTipo.Bancaria
                         oGerBoleto.MontaChaveEcomentarioBoleto(request.banco & "|" & request.seu_numero, 1, "", vComent, "")
-                        dadosComplementares.acao = Enumeradores.AcaoAtendimento.BoletoGeradoPrimeiraVia
+                        dadosComplementares.acao = Comp.Enumeradores.AcaoAtendimento.BoletoGeradoPrimeiraVia
 
                         numatend = GerAtendimentoAuto.GerarAtendimentoAuto(dadosComplementares)
                     Case tPostBoletosGeradosTipo.PrimeiraVia
                         oGerBoleto.MontaChaveEcomentarioBoleto(request.banco & "|" & request.seu_numero, 2, "", vComent, "")
-                        dadosComplementares.acao = Enumeradores.AcaoAtendimento.BoletoGeradoSegundaVia
+                        dadosComplementares.acao = Comp.Enumeradores.AcaoAtendimento.BoletoGeradoSegundaVia
 
                         numatend = GerAtendimentoAuto.GerarAtendimentoAuto(dadosComplementares)
                 End Select
@@ -187,7 +187,7 @@ Namespace Atendimento
         Friend Function ConsultarConfiguracaoAtendimentoUAUWEBInterno() As ConfigAtendimentoUAUWEBInfo
             Try
                 Dim oGerAtendimento = New GerAtendimento
-                Dim ConfigAtendimentoUAUWEB = New ConfigAtendimentoUAUWEB
+                Dim ConfigAtendimentoUAUWEB = New Talledex.UAU.Repositorio.ConfigAtendimentoUAUWEB
                 ConfigAtendimentoUAUWEB = oGerAtendimento.ConsultarConfiguracao
                 If ConfigAtendimentoUAUWEB.RowCount > 0 Then
                     Dim Resultado = ConfigAtendimentoUAUWEB.GetInfoData
@@ -430,7 +430,7 @@ Namespace Atendimento
 
                 If retorno <> "" Then Return Me.BadRequest(retorno)
 
-                oGerAtendimento.GravarAtendimento(Enumeradores.AcaoRegistro.Incluir, oAtendimento, NumVinculo, NumWorkFlow, oAtendimento.CodPes_atd, 0, oAtendimento.UsrRespon_atd, oAtendimento.CodCateg_atd, False)
+                oGerAtendimento.GravarAtendimento(Comp.Enumeradores.AcaoRegistro.Inserir, oAtendimento, NumVinculo, NumWorkFlow, oAtendimento.CodPes_atd, 0, oAtendimento.UsrRespon_atd, oAtendimento.CodCateg_atd, False)
                 resultado.AddMensagem(oAtendimento.Num_atd)
                 resultado.Continua = True
                 resultado.Sucesso = True
@@ -583,7 +583,7 @@ Namespace Atendimento
                 Resultado.Sucesso = True
                 Resultado.Continua = True
 
-                Dim permissao = (New GerPermissoes).UsuarioPossuiPermissao(UsuarioOriginal, "GEPENDEN", Enumeradores.MetodoDePermissao.Inclusao)
+                Dim permissao = (New GerPermissoes).UsuarioPossuiPermissao(UsuarioOriginal, "GEPENDEN", EnumPermissaoUAU.Inclusao)
                 If Not permissao.TemPermissao Then
                     Resultado.Continua = False
                     Resultado.Sucesso = False
@@ -636,7 +636,7 @@ Namespace Atendimento
                 End If
 
                 Dim oGerPendencia As New GerPendencia
-                Dim oPendenciaPassoWorkflowPendResp As New PendenciaPassoWorkflowPendRespostas
+                Dim oPendenciaPassoWorkflowPendResp As New Talledex.UAU.Repositorio.PendenciaPassoWorkflowPendRespostas
                 Dim oPendencia As Talledex.UAU.Repositorio.Pendencia = oGerPendencia.ConsultarPendenciaPorChave(request.numero, request.data_lancamento, request.responsavel_resolucao)
 
                 If oPendencia.RowCount = 0 Then
@@ -689,7 +689,7 @@ Namespace Atendimento
             Dim oGerAtendimento As New GerAtendimento
             Dim oAtendimento As Talledex.UAU.Repositorio.Atendimento
             Dim oGerAtendimentoAuto As New GerAtendimentoAuto
-            Dim chatAtendimento As New DadosAtendimentoChat
+            Dim chatAtendimento As New Talledex.UAU.Comp.DadosAtendimentoChat
             Dim retornoGravacao As New ImportacaoProspect.RetornoLote
 
             Try

@@ -901,7 +901,7 @@ Namespace CessaoRecebiveis
                 sqlBuilder.AppendLine("SELECT p.* FROM ContasReceber p INNER JOIN (VALUES")
 
                 For i As Integer = 0 To listaParc.Count - 1
-                    Dim p As Parcelas = listaParc(i)
+                    Dim p As Models.CessaoRecebiveis.Parcelas = listaParc(i)
                     sqlBuilder.AppendFormat("({0}, '{1}', '{2}', {3}, {4}, '{5}')", p.Empresa, Replace(p.Obra, "'", "''"), Replace(p.Venda, "'", "''"), p.Num, p.NumGer, Replace(p.Tipo, "'", "''"))
                     If i < listaParc.Count - 1 Then
                         sqlBuilder.AppendLine(",")

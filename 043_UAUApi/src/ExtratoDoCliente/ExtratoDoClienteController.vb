@@ -404,7 +404,7 @@ Namespace ExtratoDoCliente
             Dim gerenciadorVenda As GerVenda
             Dim dadosAtend As DadosComplementaresAtendimento
             Dim coment As String
-            Dim AvaAtend As New AvaliacaoAtendimento()
+            Dim AvaAtend As New Talledex.UAU.WUI.avaliacaoAtendimento.AvaliacaoAtendimento()
             Dim repAtend As New GerAtendimento()
             Dim atend As Talledex.UAU.Repositorio.Atendimento
             Dim cod_atd As Integer

@@ -376,7 +376,7 @@ Namespace PedidoCompra
             Try
                 Dim infoItem As New Repositorio.ItemPedSIInfo
                 Dim listaInfo As New List(Of Repositorio.ItemPedSIInfo)
-                For Each Item As ItemPedSI In listaItemPedSI
+                For Each Item As UAUApi.Models.PedidoCompra.ItemPedSI In listaItemPedSI
                     listaInfo.Add(ConverterInfoItemPedSi(Item))
                 Next
                 Return listaInfo

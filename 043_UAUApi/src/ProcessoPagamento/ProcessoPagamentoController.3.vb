@@ -331,7 +331,7 @@ Namespace ProcessoPagamento
 
                         'Ao gerar uma SI deve-se atualizar o percentualmente a ser apropriado do ItensProc_Item
                         UAULogger.LogInformation("Atualização de percentual de SI")
-                        resultado = genSiAprov.AtualizaPorcentItemProcSi(proc.Dados_proc.Empresa_proc, proc.Dados_proc.Obra_Proc, proc.Dados_proc.Num_Proc, "R$", proc.Dados_proc.User_Proc, False, False, True, 0, Obras.GerSiAprov.FechamentoAutomatico.NaoFechar, False, False)
+                        resultado = genSiAprov.AtualizaPorcentItemProcSi(proc.Dados_proc.Empresa_proc, proc.Dados_proc.Obra_Proc, proc.Dados_proc.Num_Proc, "R$", proc.Dados_proc.User_Proc, False, False, True, 0, Obras.GerSiAprov.FechamentoAutomatico.fecNao, False, False)
                     End If
 
                     If resultado.Sucesso Then

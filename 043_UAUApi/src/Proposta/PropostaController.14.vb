@@ -336,7 +336,7 @@ Namespace Proposta
             ' ParcelasGeradas must not be Nothing, because ForEach is called on it directly and
             ' this method has no error handling.
             request.ParcelasGeradas.ForEach(Sub(item)
-                                                repositorio.AdicionaRegistroParc(item.CodigoIntegral, item.ValorParcela)
+                                                repositorio.AdicionaRegistroParc(item.CodigoIntegral, item.Valor)
                                             End Sub)
 
             Dim RetornoValorDeducao = repositorio.RetornaValorComissaoDeduzido(request.CodigoHierarquia, request.PorcentagemComissao, request.ValorItemProposta, request.ValorTotalProduto, 0.0)

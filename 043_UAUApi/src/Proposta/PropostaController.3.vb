@@ -45,7 +45,7 @@ Namespace Proposta
                                                            .numFilial = p.numFilial,
                                                            .numlot = p.numlot,
                                                            .numQuadra = p.numQuadra,
-                                                           .valComissaoDireta = p.valComissaoDireta,
+                                                           .ValorComissaoDireta = p.valComissaoDireta,
                                                            .valVendaItem = p.valVendaItem}
                                                            )
                                          End Sub)
@@ -131,7 +131,7 @@ Namespace Proposta
 
                 'validação para gerar parcelas
                 Dim oGerModeloVenda As New GerModeloVenda
-                Dim oGerVenda As New GerVenda
+                Dim oGerVenda As New Talledex.UAU.Comp.GerVenda
                 Dim ListaPropostaParamModeloVenda As New List(Of PropostaParamModeloVenda)
                 ListaPropostaParamModeloVenda = Utilitarios.ConvertListModelOrInfo(Of PropostaParamModeloVenda, propostaParametroParcelas)(request.propostaParamParcelas, Nothing)
 

@@ -360,11 +360,11 @@ Namespace RelatorioIRPF
                     Dim codigoEmpresa As String = itenVendaObra(2)
                     Dim codigoEmpresaIntCurrent As Integer
                     ' Keeps the lowest company code that parses as an Integer. The first parsable
-                    ' item only seeds the value, because the report's starting CodigoEmpresaUauWeb
+                    ' item only seeds the value, because the report's starting CodigoEmpresaDradevioWeb
                     ' is not known. Items whose element 2 does not parse are skipped; if none
                     ' parse, the property keeps its starting value.
-                    If Integer.TryParse(codigoEmpresa, codigoEmpresaIntCurrent) AndAlso (primeiraEmpresaDaListaVendasObras Or codigoEmpresaIntCurrent < oRptRelIPRF.CodigoEmpresaUauWeb) Then
-                        oRptRelIPRF.CodigoEmpresaUauWeb = codigoEmpresaIntCurrent
+                    If Integer.TryParse(codigoEmpresa, codigoEmpresaIntCurrent) AndAlso (primeiraEmpresaDaListaVendasObras Or codigoEmpresaIntCurrent < oRptRelIPRF.CodigoEmpresaDradevioWeb) Then
+                        oRptRelIPRF.CodigoEmpresaDradevioWeb = codigoEmpresaIntCurrent
                         primeiraEmpresaDaListaVendasObras = False
                     End If
                 Next
@@ -445,8 +445,8 @@ Namespace RelatorioIRPF
                 For Each itenVendaObra In request.vendasobras_empresa
                     Dim codigoEmpresa As String = itenVendaObra(2)
                     Dim codigoEmpresaIntCurrent As Integer
-                    If Integer.TryParse(codigoEmpresa, codigoEmpresaIntCurrent) AndAlso (primeiraEmpresaDaListaVendasObras Or codigoEmpresaIntCurrent < oRptRelIPRF.CodigoEmpresaUauWeb) Then
-                        oRptRelIPRF.CodigoEmpresaUauWeb = codigoEmpresaIntCurrent
+                    If Integer.TryParse(codigoEmpresa, codigoEmpresaIntCurrent) AndAlso (primeiraEmpresaDaListaVendasObras Or codigoEmpresaIntCurrent < oRptRelIPRF.CodigoEmpresaDradevioWeb) Then
+                        oRptRelIPRF.CodigoEmpresaDradevioWeb = codigoEmpresaIntCurrent
                         primeiraEmpresaDaListaVendasObras = False
                     End If
                 Next

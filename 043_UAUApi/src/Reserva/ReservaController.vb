@@ -615,9 +615,9 @@ Namespace Reserva
                     statusContratoUnidadeApos = oGerPersonalizacoes.ConsultarStatusUnidade(rsUnidadePer.Empresa_unid, rsUnidadePer.Prod_unid, rsUnidadePer.NumPer_unid)
                     oEventosInfo.Chave_ev = "API"
                     Select Case oReserva.Status_rsv
-                        Case GerReserva.EnumStatusReserva.Pendente, GerReserva.EnumStatusReserva.Confirmada, GerReserva.EnumStatusReserva.Paga
+                        Case GerReserva.EnumStatusReserva.Pendente, GerReserva.EnumStatusReserva.AtivaConfirmada, GerReserva.EnumStatusReserva.Paga
                             oEventosInfo.Evento_ev = "Inclusão"
-                        Case GerReserva.EnumStatusReserva.Cancelada
+                        Case GerReserva.EnumStatusReserva.Cancelado
                             oEventosInfo.Evento_ev = "Cancelamento"
                     End Select
                     oEventosInfo.Objeto_ev = "Reserva"

@@ -29,7 +29,7 @@ Partial Public Class VendaController
         Dim tipoContrato As SByte = 0
         Dim objAnexo As New GerAnexo
         Dim cpfCnpj3D = String.Empty
-        Dim GerVenda As New GerVenda
+        Dim GerVenda As New Talledex.UAU.Vendas.Gerenciadores.GerVenda
         Try
 
             ' From here on, Vendas(0) is always read as the resale. When gerarVendaPrincipal is

@@ -46,7 +46,7 @@ Partial Public Class VendaController
         Dim parcelaCriar As DTOAssistenteVendaParcela
         Dim oGerBanco As New GerBanco
         Dim recebimento As DTOAssistenteVendaRecebimento
-        Dim oGerVenda As New GerVenda
+        Dim oGerVenda As New Talledex.UAU.Vendas.Gerenciadores.GerVenda
         Dim message As New StringBuilder
 
         Try

@@ -378,7 +378,7 @@ Namespace ContratosServicos.Classes
             Try
                 'valida se tem configuração a empresa para esta aprovação
                 'buscar aprovação por usuário
-                Dim aprovUsuario = gerContratos.BuscarAprovacaoContrato(_codEmpresa, _codContrato, _usuario)
+                Dim aprovUsuario = gerContratos.ConsultarAprovacaoContratoPorUsuario(_codContrato, _codEmpresa, _usuario)
                 ' Only one approval per user per contract is allowed. This returns with a message
                 ' and without setting Sucesso.
                 If aprovUsuario.RowCount > 0 Then

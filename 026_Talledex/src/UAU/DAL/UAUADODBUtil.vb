@@ -1243,6 +1243,12 @@ Public Module UAUADODBUtil
         ConnStringVSFiltro = 1
         UAUAPI = 1
         PrincipalWebServer = 2
+        ' The API's own web config (as its global filter opens it), the UauBD.ini that lists the
+        ' UAU databases, and the source the connStringUtilizar app setting picks (the default).
+        API = 0
+        UAUBANCOS = 1
+        Padrao = 3
+        Usuario = 3
     End Enum
 
 

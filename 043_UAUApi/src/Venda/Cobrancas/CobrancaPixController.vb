@@ -180,7 +180,7 @@ Namespace Venda.Cobrancas
             res.AgruparParcelas = request.AgruparParcelas
             res.PadraoCobranca = request.PadraoCobranca
             ' This origin is what separates sale charges from proposal charges in the shared DTO.
-            res.OrigemCobranca = OrigemRecebimento.GerContasReceber
+            res.OrigemCobranca = Talledex.UAU.Vendas.Enumeradores.EnumeradoresVenda.OrigemRecebimento.GerContasReceber
             res.Parcelas = New List(Of DTOPedidoParcelaCobrancaPix)
             ' If Parcelas is Nothing, For Each throws, and the caller's Catch turns that into a
             ' ServerError response.
@@ -208,7 +208,7 @@ Namespace Venda.Cobrancas
             res.UsarPadraoPixAvulso = request.UsarPadraoPixAvulso
             res.AgruparParcelas = request.AgruparParcelas
             res.PadraoCobranca = request.PadraoCobranca
-            res.OrigemCobranca = OrigemRecebimento.Proposta
+            res.OrigemCobranca = Talledex.UAU.Vendas.Enumeradores.EnumeradoresVenda.OrigemRecebimento.Proposta
             res.Parcelas = New List(Of DTOPedidoParcelaCobrancaPix)
             For Each par As ParcelaPixPropostaRequest In request.Parcelas
                 Dim pp As New DTOPedidoParcelaCobrancaPix()

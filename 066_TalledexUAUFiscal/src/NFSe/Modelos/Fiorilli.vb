@@ -568,7 +568,7 @@ Namespace NFSe.Modelos
                             ' An error with a code is stored against its RPS when that note loads
                             ' for this company; otherwise the code and description, and the
                             ' correction when present, are added as pending messages.
-                            Dim rps As New NFSeNotaFiscal(Me.EmpresaEscr_nf, msg.NotaFiscal.NumeroRPS, TipoNotaFiscal.NOTA_FISCAL)
+                            Dim rps As New NFSeNotaFiscal(Me.EmpresaEscr_nf, msg.NotaFiscal.NumeroRPS, GerNotaFiscal.AmbienteEmissaoNFSe.Proprio)
                             If rps.CarregouNotaFiscal() Then
                                 Dim GerMsg As New MensagensNFSe(rps.Empresa_nf, rps.Num_nf, msg.NotaFiscal.NumeroRPS)
                                 GerMsg.MensagemObservacaoAdd(msg.Codigo, msg.Descricao, msg.Correcao)

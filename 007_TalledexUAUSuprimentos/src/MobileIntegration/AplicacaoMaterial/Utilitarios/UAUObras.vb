@@ -53,7 +53,7 @@ Namespace MobileIntegration.AplicacaoMaterial.Utilitarios
                 gerSi.Usuario = usuario
                 gerSi.MoedaAtiva = moedaAtiva
 
-                resultado = gerSi.AtualizaPorcentItemProcSi(empresa, obra, numeroProc, moedaAtiva, usuario, False, False, True, 0, GerSiAprov.FechamentoAutomatico.NaoInformado, False, False)
+                resultado = gerSi.AtualizaPorcentItemProcSi(empresa, obra, numeroProc, moedaAtiva, usuario, False, False, True, 0, GerSiAprov.FechamentoAutomatico.fecConsultar, False, False)
                 Return resultado
             Catch ex As Exception
                 Throw
@@ -1087,7 +1087,7 @@ Namespace MobileIntegration.AplicacaoMaterial.Utilitarios
             gerSi.MoedaAtiva = moedaAtiva
             gerSi.Usuario = usuario
 
-            resultado = gerSi.DistribuirDescontoAcrescimoItemProcesso(lngEmpresa, strObra, lngNumProc, dblValAnt, dblAcrescVinc, bitTipoAcresDesc, GerSiAprov.FechamentoAutomatico.NaoInformado, False, strDataParcela, dblAcrescProcAtual, GerSiAprov.ProcessoApropDataPagto.NaoInformado)
+            resultado = gerSi.DistribuirDescontoAcrescimoItemProcesso(lngEmpresa, strObra, lngNumProc, dblValAnt, dblAcrescVinc, bitTipoAcresDesc, GerSiAprov.FechamentoAutomatico.fecConsultar, False, strDataParcela, dblAcrescProcAtual, GerSiAprov.ProcessoApropDataPagto.Consultar)
 
             Return resultado
         End Function

@@ -23,6 +23,10 @@ Namespace UAUApi.Models.ComissaoHierarquia
         ''' Held as Decimal while Valor is Double, so arithmetic mixing the two needs a conversion.
         ''' </summary>
         Public Property Porcentagem As Decimal
+        ''' <summary>
+        ''' The instalment's full code.
+        ''' </summary>
+        Public Property CodigoIntegral As String
 
     End Class
 End Namespace

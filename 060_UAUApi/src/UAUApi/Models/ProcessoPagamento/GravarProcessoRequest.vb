@@ -61,5 +61,7 @@ Namespace UAUApi.Models.ProcessoPagamento
         ''' </summary>
         Public Property PermiteBoletoVencido As Boolean?
 
+        Public Property ObservacoesPp As String
+
     End Class
 End Namespace

@@ -91,5 +91,27 @@ Public Class ParcelaRenegociacaoRequest
     <Required>
     Public Property MeioPreferencialRecebimento As Short?
 
+    ''' <summary>
+    ''' The installment as the proposal's generated installments take it: its key, due and start
+    ''' dates, interest, index and grouping. Optional, so an omitted field stays Nothing.
+    ''' </summary>
+    Public Property ChaveParcela As Integer
+    Public Property DataVencimento As Date?
+    Public Property DataIncioPagamento As Date?
+    Public Property TaxaJurosMora As Decimal?
+    Public Property JurosAtrasoRenegociacao As Byte?
+    Public Property MultaAtrasoRenegociacao As Byte?
+    Public Property CarenciaJurosMora As Short?
+    Public Property CarenciaCorrecao As Short?
+    Public Property CodigoTipoVencimentoCorrecao As String
+    Public Property CodigoIndexadorCorrecao As String
+    Public Property DataIndexadorCorrecao As Date?
+    Public Property DataIndexadorJuros As Date?
+    Public Property GrupoPlanoIndexador As Short?
+    Public Property PercentualAmortizacao As Byte?
+    Public Property QtdeParcelas As Short?
+    Public Property GrupoParcela As Short?
+    Public Property TotalParcelasEmCadaGrupo As Short?
+
 End Class
 End Namespace

@@ -16,6 +16,15 @@ Public Class ParcelaSelRenegociacaoRequest
     Public Property NumParcGer As Integer
     <Required>
     Public Property Tipo As String
+    ''' <summary>
+    ''' The installment's key within the proposal: number, generated number and type, joined by
+    ''' hyphens, as the selected keys are written after the proposal number.
+    ''' </summary>
+    Public ReadOnly Property ChaveParcela As String
+        Get
+            Return $"{NumParc}-{NumParcGer}-{Tipo}"
+        End Get
+    End Property
 
 End Class
 End Namespace

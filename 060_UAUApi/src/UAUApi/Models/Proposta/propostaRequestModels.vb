@@ -134,6 +134,14 @@ Namespace UAUApi.Models.Proposta
         Public Property itemProduto As String
         Public Property valComissaoDireta As Double
         Public Property porcentualComissao As Double
+        ''' <summary>
+        ''' The unit by client, branch, lot and block, with its sale value.
+        ''' </summary>
+        Public Property numcli As Integer
+        Public Property numFilial As Integer
+        Public Property numlot As String
+        Public Property numQuadra As String
+        Public Property valVendaItem As Double
     End Class
     Public Class ComissaoParcelamento
         <Required>
