@@ -49,9 +49,9 @@ Namespace ProcessoPagamento
                 For Each processo In request.processospagamentos_a_aprovar
                     Dim permissao As EnumPermissaoUAU
                     If processo.confirmarAprovacaoValue = True Then
-                        permissao = EnumPermissaoUAU.verbaProcessoPagamentoAutorizarDesaprovarQ
+                        permissao = EnumPermissaoUAU.Inclusao
                     Else
-                        permissao = EnumPermissaoUAU.verbaProcessoPagamentoAlterarQuantidade
+                        permissao = EnumPermissaoUAU.Exclusao
                     End If
 
                     If GerProcessoPagamento.ValidarPermissaoDvqValor(usuarioLogado, processo.codigoEmpresaValue, processo.codigoObraValue, processo.numeroProcessoValue, permissao, processo.codigoDepartamentoValue) Then
