@@ -713,21 +713,8 @@ Public Class GerContratos
     ''' process numbers.
     ''' </summary>
     Public Function ConsultarAdiantamentosContratoPorProcessos(ByVal empresa As Short, ByVal obra As String, ByVal processos As String) As AdiantamentoContrato
-        Dim objAdiant As New AdiantamentoContrato
-        Dim parametros As New System.Collections.Specialized.ListDictionary
-        Dim nomes As New List(Of String)
-        parametros.Add(UAUADODBUtil.CriaADODBAParameter("@Empresa_AdCont", SqlDbType.SmallInt), empresa)
-        parametros.Add(UAUADODBUtil.CriaADODBAParameter("@Obra_AdCont", SqlDbType.VarChar, 10), obra)
-        For Each processo As String In processos.Split(","c)
-            If processo.Trim() = "" Then Continue For
-            Dim prm As UAUADODB.Parameter = UAUADODBUtil.CriaADODBAParameter("@Proc" & nomes.Count, SqlDbType.Int)
-            parametros.Add(prm, CInt(processo.Trim()))
-            nomes.Add(prm.Name)
-        Next
-        If nomes.Count = 0 Then nomes.Add("NULL")
-        objAdiant.LoadFromSql("SELECT * FROM AdiantamentoContrato WHERE Empresa_AdCont = @Empresa_AdCont AND Obra_AdCont = @Obra_AdCont " &
-                              "AND NumProc_AdCont IN (" & String.Join(", ", nomes) & ")", parametros)
-        Return objAdiant
+        Return CarregarPorLista(Of AdiantamentoContrato)("SELECT * FROM AdiantamentoContrato WHERE Empresa_AdCont = @Empresa AND Obra_AdCont = @Obra",
+                                                         ParametrosEmpresaObra(empresa, obra), "NumProc_AdCont", processos, SqlDbType.Int)
     End Function
 
     ''' <summary>
@@ -780,17 +767,14 @@ Public Class GerContratos
                                                                      ByVal parametros As System.Collections.Specialized.ListDictionary,
                                                                      ByVal coluna As String, ByVal valores As String, ByVal tipo As SqlDbType) As T
         Dim entidade As New T
-        Dim nomes As New List(Of String)
+        Dim lista As New List(Of Object)
         For Each valor As String In valores.Split(","c)
             valor = valor.Trim()
             If valor.Length >= 2 AndAlso valor.StartsWith("'") AndAlso valor.EndsWith("'") Then valor = valor.Substring(1, valor.Length - 2).Replace("''", "'")
             If valor = "" Then Continue For
-            Dim prm As UAUADODB.Parameter = UAUADODBUtil.CriaADODBAParameter("@Lista" & nomes.Count, tipo, If(tipo = SqlDbType.VarChar, 100, 0))
-            If tipo = SqlDbType.VarChar Then parametros.Add(prm, valor) Else parametros.Add(prm, CInt(valor))
-            nomes.Add(prm.Name)
+            If tipo = SqlDbType.VarChar Then lista.Add(valor) Else lista.Add(CInt(valor))
         Next
-        If nomes.Count = 0 Then nomes.Add("NULL")
-        entidade.LoadFromSql(consulta & " AND " & coluna & " IN (" & String.Join(", ", nomes) & ")", parametros)
+        entidade.LoadFromSql(consulta & " AND " & MetodosGerais.CondicaoEmLista(coluna, "Lista", lista, tipo, If(tipo = SqlDbType.VarChar, 100, 0), parametros), parametros)
         Return entidade
     End Function
 

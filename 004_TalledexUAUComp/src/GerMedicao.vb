@@ -273,14 +273,12 @@ Public Class GerMedicao
             params.Add(UAUADODBUtil.CriaADODBAParameter("@TipoServMat_Itens", SqlDbType.TinyInt), tipoServMat)
         End If
         If Not String.IsNullOrWhiteSpace(itensCont) Then
-            Dim nomes As New List(Of String)
+            Dim itens As New List(Of Integer)
             For Each item As String In itensCont.Split(","c)
                 If item.Trim() = "" Then Continue For
-                Dim nome As String = "@Item_DescM" & nomes.Count
-                nomes.Add(nome)
-                params.Add(UAUADODBUtil.CriaADODBAParameter(nome, SqlDbType.Int), CInt(item.Trim()))
+                itens.Add(CInt(item.Trim()))
             Next
-            If nomes.Count > 0 Then sql.Append(" AND DescMedicao.Item_DescM IN (" & String.Join(", ", nomes) & ")")
+            If itens.Count > 0 Then sql.Append(" AND " & MetodosGerais.CondicaoEmLista("DescMedicao.Item_DescM", "Item_DescM", itens, SqlDbType.Int, 0, params))
         End If
         objDescMedicao.LoadFromSql(sql.ToString(), params)
         Return objDescMedicao

@@ -1269,21 +1269,6 @@ Public Class GerPlanejamento
     End Property
 
     ''' <summary>
-    ''' Adds one parameter per value to parametros and returns "coluna IN (@p0, @p1, ...)".
-    ''' </summary>
-    Private Function MontarInParametros(ByVal coluna As String, ByVal prefixo As String, ByVal valores As IEnumerable(Of String),
-                                        ByVal parametros As System.Collections.Specialized.ListDictionary) As String
-        Dim nomes As New List(Of String)
-        For Each valor As String In valores.Distinct()
-            Dim prm As UAUADODB.Parameter = UAUADODBUtil.CriaADODBAParameter("@" & prefixo & nomes.Count, SqlDbType.VarChar, 50)
-            parametros.Add(prm, valor)
-            nomes.Add(prm.Name)
-        Next
-        If nomes.Count = 0 Then Return "1 = 0"
-        Return coluna & " IN (" & String.Join(", ", nomes) & ")"
-    End Function
-
-    ''' <summary>
     ''' The inputs of the work whose codes are in the list, in the form the callers build:
     ''' quoted codes, quotes doubled, separated by commas ('A1','B''2').
     ''' </summary>
@@ -1298,7 +1283,7 @@ Public Class GerPlanejamento
             parametros.Add(UAUADODBUtil.CriaADODBAParameter("@Empresa_ins", SqlDbType.SmallInt), empresa)
             parametros.Add(UAUADODBUtil.CriaADODBAParameter("@Obra_ins", SqlDbType.VarChar, 10), obra)
             oInsumos.LoadFromSql("SELECT * FROM Insumos WHERE Empresa_ins = @Empresa_ins AND Obra_ins = @Obra_ins AND " &
-                                 MontarInParametros("Cod_ins", "Ins", codigos, parametros), parametros)
+                                 MetodosGerais.CondicaoEmLista("Cod_ins", "Ins", codigos, SqlDbType.VarChar, 50, parametros), parametros)
             Return oInsumos
         Catch ex As Exception
             Throw
@@ -1370,7 +1355,7 @@ Public Class GerPlanejamento
             parametros.Add(UAUADODBUtil.CriaADODBAParameter("@Empresa_ins", SqlDbType.SmallInt), empresa)
             parametros.Add(UAUADODBUtil.CriaADODBAParameter("@Obra_ins", SqlDbType.VarChar, 10), obra)
             oInsumos.LoadFromSql("SELECT * FROM Insumos WHERE Empresa_ins = @Empresa_ins AND Obra_ins = @Obra_ins AND " &
-                                 MontarInParametros("Cod_ins", "Ins", insumos, parametros), parametros)
+                                 MetodosGerais.CondicaoEmLista("Cod_ins", "Ins", insumos, SqlDbType.VarChar, 50, parametros), parametros)
             _listaInsumos = oInsumos.GetToList(Of Repositorio.InsumosInfo)()
         Catch ex As Exception
             Throw
@@ -1388,7 +1373,7 @@ Public Class GerPlanejamento
             parametros.Add(UAUADODBUtil.CriaADODBAParameter("@Empresa_insm", SqlDbType.SmallInt), empresa)
             parametros.Add(UAUADODBUtil.CriaADODBAParameter("@Obra_insm", SqlDbType.VarChar, 10), obra)
             oInsumoMes.LoadFromSql("SELECT * FROM InsumoMes WHERE Empresa_insm = @Empresa_insm AND Obra_insm = @Obra_insm AND " &
-                                   MontarInParametros("CodIns_insm", "Ins", insumos, parametros), parametros)
+                                   MetodosGerais.CondicaoEmLista("CodIns_insm", "Ins", insumos, SqlDbType.VarChar, 50, parametros), parametros)
             _listaInsumoMes = oInsumoMes.GetToList(Of Repositorio.InsumoMesInfo)()
         Catch ex As Exception
             Throw
@@ -1402,7 +1387,7 @@ Public Class GerPlanejamento
         Dim oInsumosGeral As New Repositorio.InsumosGeral
         Dim parametros As New System.Collections.Specialized.ListDictionary
         Try
-            oInsumosGeral.LoadFromSql("SELECT * FROM InsumosGeral WHERE " & MontarInParametros("Cod_ins", "Ins", insumos, parametros), parametros)
+            oInsumosGeral.LoadFromSql("SELECT * FROM InsumosGeral WHERE " & MetodosGerais.CondicaoEmLista("Cod_ins", "Ins", insumos, SqlDbType.VarChar, 50, parametros), parametros)
             _listaInsumosGeral = oInsumosGeral.GetToList(Of Repositorio.InsumosGeralInfo)()
         Catch ex As Exception
             Throw

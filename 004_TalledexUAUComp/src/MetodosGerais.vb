@@ -3318,6 +3318,22 @@ WHERE  class = 1
         Return CBool(valor)
     End Function
 
+    ''' <summary>
+    ''' Adds one parameter of the type per distinct value to parametros and returns
+    ''' "coluna IN (@prefixo0, @prefixo1, ...)", or "1 = 0" when there is no value.
+    ''' </summary>
+    Public Shared Function CondicaoEmLista(ByVal coluna As String, ByVal prefixo As String, ByVal valores As IEnumerable, ByVal tipo As SqlDbType,
+                                           ByVal tamanho As Integer, ByVal parametros As System.Collections.Specialized.ListDictionary) As String
+        Dim nomes As New List(Of String)
+        For Each valor As Object In valores.Cast(Of Object)().Distinct()
+            Dim prm As UAUADODB.Parameter = UAUADODBUtil.CriaADODBAParameter("@" & prefixo & nomes.Count, tipo, tamanho)
+            parametros.Add(prm, valor)
+            nomes.Add(prm.Name)
+        Next
+        If nomes.Count = 0 Then Return "1 = 0"
+        Return coluna & " IN (" & String.Join(", ", nomes) & ")"
+    End Function
+
 #End Region
 
 End Class
