@@ -174,6 +174,7 @@ Public Class EnumeradoresBoleto
         ParcelasTemp = 2
         ProUAU = 3
         GeracaoRemessaCobranca = 4
+        GerBoleto = 5
     End Enum
 
     Public Enum AcaoValorAcrescimo

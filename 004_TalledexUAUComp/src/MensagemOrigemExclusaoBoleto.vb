@@ -6,6 +6,7 @@ Public Class MensagemOrigemExclusaoBoleto
     Private Const ParcelasTemp As String = "ParcelasTemp"
     Private Const ProUAU As String = "ProUAU"
     Private Const GeracaoRemessaCobranca As String = "Geração de Remessa de Cobrança"
+    Private Const GerBoleto As String = "GerBoleto"
 
     ''' <summary>
     ''' Método que retorna a constante da origem em MensagemOrigemExclusaoBoleto referente ao enumerador EnumOrigemExclusaoBoleto.

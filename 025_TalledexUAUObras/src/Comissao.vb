@@ -25,7 +25,7 @@ Public Class Comissao
 
                 ' When validation fails nothing is added, but the result is still returned for the
                 ' caller to inspect.
-                res = .ValidarParametrosImpostosPorCodigoServicoFiscal(rsCodigoServico, CodigoPessoa, CodigoCidade, , TipoNotaFiscal)
+                res = .ValidarParametrosImpostosPorCodigoServicoFiscal(rsCodigoServico, CodigoPessoa, CodigoCidade, "", TipoNotaFiscal)
 
                 If res.Sucesso Then
                     _listaImpostosGeral.AddRange(ServicoFiscal.GerarListaImpostos(numeroServico, CodigoPessoa, CodigoEmpresa, CodigoObra,

@@ -439,7 +439,7 @@ Public Class ProcessoPagamentoProxy
                 novoItem.VinculoPL.Add(x)
             Next
 
-            If itemProc.G1G2 = EnumTipoControle.FINANCEIRO Then
+            If itemProc.G1G2 = EnumTipoControle.G2_VERBA Then
                 ' The rounding difference is absorbed into quantity for financial control and into
                 ' price otherwise. For example, a difference of 0.30 with price 1.00 adds 0.30 to
                 ' quantity; with quantity 3 it adds 0.10 to price.

@@ -1051,7 +1051,7 @@ Public Class RelatorioMedicao
             w_PesTel = New Repositorio.PesTel
 
             w_Pessoas = oPessoas.ConsultarPessoasPorChave(_empresaFat)
-            w_endereco = oPessoas.ConsultarEnderecoPorPessoaETipo(_empresaFat, Repositorio.PesEndereco.Tipos.Residencial)
+            w_endereco = oPessoas.ConsultarEnderecoPorPessoaETipo(_empresaFat, Repositorio.PesEndereco.TipoEndereco.Principal)
 
             If w_Pessoas.RowCount > 0 Then
                 _nomeContratante = w_Pessoas.Nome_pes

@@ -43,4 +43,11 @@ Public Class AplicativoFunctions
         Return -1
     End Function
 
+    ''' <summary>True when the workspace has reported an error (Erros is set).</summary>
+    Public ReadOnly Property OcorreuErros As Boolean
+        Get
+            Return Erros IsNot Nothing
+        End Get
+    End Property
+
 End Class

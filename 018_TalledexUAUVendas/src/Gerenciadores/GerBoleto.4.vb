@@ -671,5 +671,15 @@ Partial Public Class GerBoleto
                                                                                              venda))
     End Function
 
+    ''' <summary>
+    ''' Layout of the booklet, the layoutCarne GerarCarne hands the reports: 0 and 1 the vertical
+    ''' report (0 on a page of one slip), any other the horizontal one.
+    ''' </summary>
+    Public Enum TipoCarne
+        UmBoletoPorPagina = 0
+        TresBoletosPorPaginaNaVertical = 1
+        DoisBoletosPorPagina = 2
+    End Enum
+
 End Class
 End Namespace

@@ -4,7 +4,7 @@ Namespace Gerenciadores
     ''' The sales manager of this library: Comp.GerVenda's work (history SQL, webhook) with what the
     ''' sales screens and receipts add on top (billing clients of the instalments).
     ''' </summary>
-    Public Class GerVenda
+    Partial Public Class GerVenda
         Inherits Talledex.UAU.Comp.GerVenda
 
         ''' <summary>

@@ -30,7 +30,7 @@ Namespace AcompanhamentoEntrega
                 ' The user is resolved inside the Try, so an authentication failure is answered as
                 ' a server error too.
                 Dim usuario As String = UsuarioAutenticado()
-                Dim list As Dados_ProcColecao = gerAcompEntrega.ConsultarDadosEntrega(request.empresas_obras, False, False, "", 0, usuario)
+                Dim list As Dados_Proc = gerAcompEntrega.ConsultarDadosEntrega(request.empresas_obras, False, False, "", 0, usuario)
                 Return Utilitarios.RetornaDataSetJson(list.GetDataSet)
             Catch ex As Exception
                 Return ResponseHandler.ServerError(ex)

@@ -166,7 +166,7 @@ Namespace AcompanharEntrega
         PreAcompEntregaInfo.DataAlt_pae = Date.Now
         PreAcompEntregaInfo.UsrAlt_pae = user
 
-        gerPreAcompEntrega.ConsultarPreEntregaPorProcesso(request.Empresa, request.Obra, request.Processo)
+        gerPreAcompEntrega.ConsultarPreEntregaPorProcesso(request.Empresa, request.Obra, request.Processo, False)
         ' Se é um cadastro novo...
         If gerPreAcompEntrega.RowCount = 0 Then
           codPreAcomp = gerPreAcompEntrega.Insert(PreAcompEntregaInfo)
@@ -215,10 +215,10 @@ Namespace AcompanharEntrega
         End If
 
         ' Inclui o texto do botão "detalhes" (texto animação vermelho = p_FAComentario 2)
-        gerAnexo.InserirComentario(GerAnexo.TipoComentario.p_FAComentario, UCase("PROCESSO " & request.Processo & "-" & request.Obra), String.Format("Registro de pré-entrega {0}", If(gerPreAcompEntrega.RowCount = 0, "realizado", "atualizado")) & vbNewLine & textoComentario.ToString, Now, user, request.Empresa)
+        gerAnexo.InserirComentario(GerAnexo.TipoComentario.Interna, UCase("PROCESSO " & request.Processo & "-" & request.Obra), String.Format("Registro de pré-entrega {0}", If(gerPreAcompEntrega.RowCount = 0, "realizado", "atualizado")) & vbNewLine & textoComentario.ToString, Now, user, request.Empresa)
 
         'Inclui os anexos
-        gerAnexo.AtualizarVinculos(GerAnexo.TipoAnexo.p_Obra, UCase("PROCESSO " & request.Processo & "-" & request.Obra), request.Empresa)
+        gerAnexo.AtualizarVinculos(GerAnexo.TipoAnexo.Comentario, UCase("PROCESSO " & request.Processo & "-" & request.Obra), request.Empresa)
 
         Return RetornarPreEntrega(request.Empresa, request.Obra, request.Processo)
 
@@ -241,7 +241,7 @@ Namespace AcompanharEntrega
       Dim gerAcompEntrega As New Suprimentos.GerAcompEntrega
       Dim gerComposicoes As New GerComposicoes
       Dim gerPermissoes As New GerPermissoes
-      Dim gerNotaFiscalEntrada As New Fiscal.GerNotaFiscalEntrada
+      Dim gerNotaFiscalEntrada As New Talledex.UAU.Fiscal.GerNotaFiscalEntrada
       Dim gerObras As New GerObras
       Dim gerSiAprov As New Obras.GerSiAprov
       Dim dadosProcesso = New Repositorio.Dados_Proc
@@ -276,13 +276,13 @@ Namespace AcompanharEntrega
         End If
 
         'validação da chave(cod. de barras) da Nota Fiscal
-        msgValid = gerNotaFiscalEntrada.NumeroNFEstaValido(request.ChaveNotaFiscal, "NF")
+        msgValid = gerNotaFiscalEntrada.NumeroNFEstaValido(request.ChaveNotaFiscal, "NF", False)
         If String.IsNullOrEmpty(msgValid) = False Then
           msgNaoAutorizado.AppendLine(msgValid)
         End If
 
         ' Validar Chave NF frete (FAFReferencia_NotaFiscal3)
-        msgValid = gerNotaFiscalEntrada.NumeroNFEstaValido(request.ChaveNotaFiscalFrete, "NF")
+        msgValid = gerNotaFiscalEntrada.NumeroNFEstaValido(request.ChaveNotaFiscalFrete, "NF", False)
         If String.IsNullOrEmpty(msgValid) = False Then
           msgNaoAutorizado.AppendLine(msgValid)
         End If
@@ -294,7 +294,7 @@ Namespace AcompanharEntrega
             If .ChaveNotaFiscal <> "" AndAlso gerNotaFiscalEntrada.NaoPermiteCNPJRaizDifForn = True Then
               Dim dadosPessoa = gerPessoas.ConsultarPessoasPorChave(dadosProcesso.CodForn_Proc)
               If dadosPessoa.RowCount Then
-                If dadosPessoa.Tipo_pes = Repositorio.Pessoas.TipoPessoa.tpjurídica AndAlso gerNotaFiscalEntrada.CompararRaizChaveCNPJ(.ChaveNotaFiscal, dadosPessoa.Cpf_pes) = False Then
+                If dadosPessoa.Tipo_pes = GerPessoas.EnumTipoPessoa.Juridica AndAlso gerNotaFiscalEntrada.CompararRaizChaveCNPJ(.ChaveNotaFiscal, dadosPessoa.Cpf_pes) = False Then
                   msgNaoAutorizado.AppendLine("Não foi possível carregar as informações da NF-e." & vbNewLine &
                     "A raiz do CNPJ da nota fiscal é diferente da raiz do CNPJ do fornecedor")
                 End If
@@ -317,7 +317,7 @@ Namespace AcompanharEntrega
         If String.IsNullOrEmpty(request.CodigoDoBoleto) = False Then
           gerResultadoExecucao = gerProcessoPagamento.AtualizarCodigoBarrasNoProcessoPgto(request.Empresa, request.Obra, numProcVinculado, request.CodigoDoBoleto)
           If gerResultadoExecucao.Sucesso Then
-            gerResultadoExecucao = gerFinanceiro.ValidarCodigoBarras(request.CodigoDoBoleto, request.Empresa, request.Obra, numProcVinculado)
+            gerResultadoExecucao = gerFinanceiro.ValidarCodigoBarras(request.CodigoDoBoleto, request.Empresa, request.Obra, numProcVinculado, False)
             If gerResultadoExecucao.Sucesso = False Then
               msgNaoAutorizado.AppendLine(String.Format("CodigoDoBoleto: {0}", gerResultadoExecucao.Mensagem))
             End If
@@ -330,7 +330,7 @@ Namespace AcompanharEntrega
         If NumProcVinculadoFrete <> 0 AndAlso String.IsNullOrEmpty(request.CodigoDoBoletoFrete) = False Then
           gerResultadoExecucao = gerProcessoPagamento.AtualizarCodigoBarrasNoProcessoPgto(request.Empresa, request.Obra, NumProcVinculadoFrete, request.CodigoDoBoletoFrete)
           If gerResultadoExecucao.Sucesso Then
-            gerResultadoExecucao = gerFinanceiro.ValidarCodigoBarras(request.CodigoDoBoletoFrete, request.Empresa, request.Obra, NumProcVinculadoFrete)
+            gerResultadoExecucao = gerFinanceiro.ValidarCodigoBarras(request.CodigoDoBoletoFrete, request.Empresa, request.Obra, NumProcVinculadoFrete, False)
             If gerResultadoExecucao.Sucesso = False Then
               msgNaoAutorizado.AppendLine(String.Format("CodigoDoBoletoFrete: {0}", gerResultadoExecucao.Mensagem))
             End If
@@ -411,7 +411,7 @@ Namespace AcompanharEntrega
 
       Try
 
-        GerpreAcomp.ConsultarPreEntregaPorProcesso(empresa, obra, processo)
+        GerpreAcomp.ConsultarPreEntregaPorProcesso(empresa, obra, processo, False)
 
         result = GerpreAcomp.GetDataSet.Tables(0).AsEnumerable.Select(Function(item) New PreEntregaResponse With {
              .NumeroPreEntrega = item("Num_pae"),

@@ -31,8 +31,8 @@ Namespace Anexo
                 Dim ger As New GerAnexo
                 Dim empresa As String = ""
                 If ger.TemCampoEmpresa(request.chave) And request.separarchave_empresa Then
-                    request.chave = ger.RetornarConstanteValor(request.chave, GerAnexo.TipoValor.Codigo, True)
-                    empresa = ger.RetornarConstanteValor(request.chave, GerAnexo.TipoValor.Empresa, False)
+                    request.chave = ger.RetornarConstanteValor(request.chave, GerAnexo.TipoValor.ValorChave, True)
+                    empresa = ger.RetornarConstanteValor(request.chave, GerAnexo.TipoValor.ValorEmpresa, False)
                 Else
                     empresa = request.chave
                 End If
@@ -54,8 +54,8 @@ Namespace Anexo
                 Dim ger As New GerAnexo
                 Dim empresa As String = ""
                 If ger.TemCampoEmpresa(request.chave) And request.separarchave_empresa Then
-                    request.chave = ger.RetornarConstanteValor(request.chave, GerAnexo.TipoValor.Codigo, True)
-                    empresa = ger.RetornarConstanteValor(request.chave, GerAnexo.TipoValor.Empresa, False)
+                    request.chave = ger.RetornarConstanteValor(request.chave, GerAnexo.TipoValor.ValorChave, True)
+                    empresa = ger.RetornarConstanteValor(request.chave, GerAnexo.TipoValor.ValorEmpresa, False)
                 Else
                     empresa = request.chave
                 End If
@@ -476,9 +476,9 @@ Namespace Anexo
                         Return ResponseHandler.BadRequest("E somente possível adicionar ou usuários ‘’UsuarioPrivado’’ ou grupos de usuários ‘’GrupoPrivado’’ para comentários privados ‘’1-Privado’’, não ambos.", "")
                     End If
 
-                    tipoSelecao = IIf(qntdUsuarios > 0, TipoSelecaoComentario.Usuarios, TipoSelecaoComentario.GrupoUsuarios)
+                    tipoSelecao = IIf(qntdUsuarios > 0, TipoSelecaoComentario.Usuario, TipoSelecaoComentario.Grupo)
 
-                    If tipoSelecao = TipoSelecaoComentario.Usuarios Then ' Verifica se os usuários existem
+                    If tipoSelecao = TipoSelecaoComentario.Usuario Then ' Verifica se os usuários existem
 
                         For Each item As String In itensUsrGrupoUsr
                             If Not gerenciarUsuarios.VerificarSeUsuarioExiste(item) Then

@@ -71,12 +71,12 @@ Namespace Atendimento
                 Select Case request.tipo_bol
                     Case tPostBoletosGeradosTipo.Bancaria
                         oGerBoleto.MontaChaveEcomentarioBoleto(request.banco & "|" & request.seu_numero, 1, "", vComent, "")
-                        dadosComplementares.acao = Comp.Enumeradores.AcaoAtendimento.BoletoGeradoPrimeiraVia
+                        dadosComplementares.acao = Comp.Enumeradores.AcaoAtendimento.boleto
 
                         numatend = GerAtendimentoAuto.GerarAtendimentoAuto(dadosComplementares)
                     Case tPostBoletosGeradosTipo.PrimeiraVia
                         oGerBoleto.MontaChaveEcomentarioBoleto(request.banco & "|" & request.seu_numero, 2, "", vComent, "")
-                        dadosComplementares.acao = Comp.Enumeradores.AcaoAtendimento.BoletoGeradoSegundaVia
+                        dadosComplementares.acao = Comp.Enumeradores.AcaoAtendimento.segViaBoleto
 
                         numatend = GerAtendimentoAuto.GerarAtendimentoAuto(dadosComplementares)
                 End Select
@@ -478,7 +478,7 @@ Namespace Atendimento
 
         Private Function ConsultarNumeroVinculoCategoriaDeComentarioComWorkFlow(codigoCategoria As String) As Integer
             Try
-                Return (New GerCategorias().ObterNumVinculoCategoriaComWorkFlow(GerCategorias.TipoCategoria.Atendimento, codigoCategoria))
+                Return (New GerCategorias().ObterNumVinculoCategoriaComWorkFlow(GerCategorias.TipoCategoria.CategoriasDeComentario, codigoCategoria))
             Catch ex As Exception
                 Throw
             End Try

@@ -14,7 +14,7 @@ Namespace DashboardMobile
             Try
                 Dim bus As New Talledex.UAU.Comp.IntegracaoMobileAPI.DashboardMobile.DashboardMobileIntegration
 
-                Dim retApi As Talledex.UAU.Comp.IntegracaoMobileAPI.DashboardMobile.DashboardMobileIntegration.RetornoDashboardMobile
+                Dim retApi As Talledex.UAU.Comp.IntegracaoMobileAPI.DashboardMobile.Model.DashboardCardsModel
 
                 retApi = bus.RetornaCardsDashboard(params.Empresa, params.Obra, params.Fornecedor)
 
@@ -34,7 +34,7 @@ Namespace DashboardMobile
             Try
                 Dim bus As New Talledex.UAU.Comp.IntegracaoMobileAPI.DashboardMobile.DashboardMobileIntegration
 
-                Dim retApi As Talledex.UAU.Comp.IntegracaoMobileAPI.DashboardMobile.DashboardMobileIntegration.RetornoDashboardMobile
+                Dim retApi As Talledex.UAU.Comp.IntegracaoMobileAPI.DashboardMobile.Model.CardCaixaObraModel
 
                 retApi = bus.RetornaCardCaixaObra(params.Empresa, params.Obra, params.Fornecedor)
 

@@ -415,7 +415,7 @@ Namespace ExtratoDoCliente
                 gerAtendAuto = New GerAtendimentoAuto()
                 gerenciadorVenda = New GerVenda()
                 dadosAtend = New DadosComplementaresAtendimento()
-                gerenciadorVenda.MontaChaveEcomentarioExtCliente(request.empresa, request.obra, request.num_venda, "", , coment)
+                gerenciadorVenda.MontaChaveEcomentarioExtCliente(request.empresa, request.obra, request.num_venda, "", "", coment)
                 dadosAtend.acao = 7
                 dadosAtend.Coment = coment
                 dadosAtend.Emp = request.empresa
@@ -424,7 +424,7 @@ Namespace ExtratoDoCliente
                 dadosAtend.usuarioLogado = ""
                 cod_atd = gerAtendAuto.GerarAtendimentoAuto(dadosAtend)
                 atend = repAtend.ConsultarDadosAtendimento(cod_atd)
-                If atend.RowCount > 0 AndAlso atend.Status_atd = Enumeradores.StatusAtendimento.Concluido Then
+                If atend.RowCount > 0 AndAlso atend.Status_atd = GerAtendimento.StatusAtendimento.Encerrado Then
                     aux = AvaAtend.PreencherAvaliacaoAtendimento(cod_atd, 0)
                     If Len(aux) > 0 Then
                         Dim Config As ConfigAtendimentoAutomatico = New ConfigAtendimentoAutomatico()

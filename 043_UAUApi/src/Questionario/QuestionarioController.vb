@@ -30,16 +30,16 @@ Namespace Questionario
                 GravarQuestionario(requestGravarQuestionario)
 
                 If request.possui_estrutura Then
-                    gerFvsUn.AprovarFVSUnidadeEstrutura(GerFVS.NivelFVS.ServicoUnidadeEstrutura, request.empresa, request.obra,
+                    gerFvsUn.AprovarFVSUnidadeEstrutura(GerFVS.NivelFVS.Estrutura, request.empresa, request.obra,
                                             request.CodServico_ContServ, request.Num_ContServ,
                                            request.produto, request.personalizacao, request.sequencia,
                                             IIf(request.status = 0, False, True), request.usuario)
 
-                    If gerFvsUn.StatusFvsUnidadeEstruturaPermiteAprovacao(GerFVS.NivelFVS.ServicoUnidadeEstrutura, request.empresa, request.obra,
+                    If gerFvsUn.StatusFvsUnidadeEstruturaPermiteAprovacao(GerFVS.NivelFVS.Estrutura, request.empresa, request.obra,
                                             request.CodServico_ContServ, request.Num_ContServ,
                                            request.produto, request.personalizacao) Then
 
-                        gerFvsUn.AprovarFVSUnidadeEstrutura(GerFVS.NivelFVS.ServicoUnidade, request.empresa, request.obra,
+                        gerFvsUn.AprovarFVSUnidadeEstrutura(GerFVS.NivelFVS.Unidade, request.empresa, request.obra,
                                                 request.CodServico_ContServ, request.Num_ContServ,
                                                request.produto, request.personalizacao, request.sequencia,
                                                 IIf(request.status = 0, False, True), request.usuario)

@@ -1,0 +1,180 @@
+Imports System.Collections.Specialized
+Imports System.Text
+
+Namespace Gerenciadores
+
+    ''' <summary>
+    ''' An item of a sale (ItensVenda) with the description of its product (PrdSrv) and the
+    ''' identifier of its unit (UnidadePer).
+    ''' </summary>
+    Public Class ItensComDescricao
+        Inherits Talledex.UAU.Repositorio.ItensVendaInfo
+
+        Public Property Descricao_psc As String
+        Public Property Identificador_unid As String
+    End Class
+
+    ''' <summary>
+    ''' An open slip of an instalment (RecebAuto) with the data of the slip (Boleto); EhBoletoHibrido
+    ''' when the slip also carries a Pix (BoletoHibrido).
+    ''' </summary>
+    Public Class BoletoComVenda
+        Inherits Talledex.UAU.Repositorio.RecebAutoInfo
+
+        Public Property SeuNum_Bol As Long
+        Public Property Banco_Bol As Short
+        Public Property DataVenc_bol As Date
+        Public Property ValDoc_Bol As Double
+        Public Property EhBoletoHibrido As Boolean
+    End Class
+
+    ''' <summary>
+    ''' An instalment of an active Pix charge (PixTransacaoCobParcelas) with the data of the charge
+    ''' (PixTransacaoCob).
+    ''' </summary>
+    Public Class PixComVenda
+        Inherits Talledex.UAU.Repositorio.PixTransacaoCobParcelasInfo
+
+        Public Property Txid_Ptc As String
+        Public Property BancoPixEmissor_ptc As Short
+        Public Property DataVencimento_Ptc As Date
+        Public Property ValorTotalCob_Ptc As Double
+    End Class
+
+    Partial Public Class GerVenda
+
+        ''' <summary>
+        ''' The sales not cancelled (Status_Ven other than 1) that still have instalments to receive
+        ''' (ContasReceber) of the person with this CPF/CNPJ: as titular client (Tipo_CVen 0), or as
+        ''' any client of the sale when pesquisaPorNaoTitulares.
+        ''' </summary>
+        Public Function ConsultarVendasEmAberto(cpfCnpj As String, pesquisaPorNaoTitulares As Boolean) As List(Of Talledex.UAU.Repositorio.VendasInfo)
+            Dim parametros As New ListDictionary
+            Dim sql As New StringBuilder
+
+            parametros.Add(Talledex.UAU.DAL.UAUADODBUtil.CriaADODBAParameter("@CpfCnpj", SqlDbType.VarChar, 14), cpfCnpj)
+
+            sql.AppendLine("SELECT Vendas.*")
+            sql.AppendLine("FROM Vendas")
+            sql.AppendLine("WHERE Vendas.Status_Ven <> 1")
+            sql.AppendLine("  AND EXISTS (SELECT 1 FROM VendaClientes")
+            sql.AppendLine("              INNER JOIN Pessoas ON Pessoas.Cod_pes = VendaClientes.Cliente_CVen")
+            sql.AppendLine("              WHERE VendaClientes.Empresa_cven = Vendas.Empresa_ven")
+            sql.AppendLine("                AND VendaClientes.Obra_CVen = Vendas.Obra_Ven")
+            sql.AppendLine("                AND VendaClientes.Num_CVen = Vendas.Num_Ven")
+            sql.AppendLine("                AND Pessoas.Cpf_pes = @CpfCnpj")
+            If Not pesquisaPorNaoTitulares Then
+                sql.AppendLine("                AND VendaClientes.Tipo_CVen = 0")
+            End If
+            sql.AppendLine("             )")
+            sql.AppendLine("  AND EXISTS (SELECT 1 FROM ContasReceber")
+            sql.AppendLine("              WHERE ContasReceber.Empresa_prc = Vendas.Empresa_ven")
+            sql.AppendLine("                AND ContasReceber.Obra_Prc = Vendas.Obra_Ven")
+            sql.AppendLine("                AND ContasReceber.NumVend_prc = Vendas.Num_Ven)")
+            sql.AppendLine("ORDER BY Vendas.Empresa_ven, Vendas.Obra_Ven, Vendas.Num_Ven")
+
+            Dim vendas As New Talledex.UAU.Repositorio.Vendas
+            vendas.LoadFromSql(sql.ToString(), parametros)
+            Return vendas.GetToList(Of Talledex.UAU.Repositorio.VendasInfo)()
+        End Function
+
+        ''' <summary>
+        ''' The items of the sales, with the description of the product and the identifier of the unit.
+        ''' </summary>
+        Public Overloads Function ConsultarItensVenda(vendas As List(Of Talledex.UAU.Repositorio.VendasInfo)) As List(Of ItensComDescricao)
+            Dim parametros As New ListDictionary
+            Dim sql As New StringBuilder
+
+            sql.AppendLine("SELECT ItensVenda.*, PrdSrv.Descricao_psc, UnidadePer.Identificador_unid")
+            sql.AppendLine("FROM ItensVenda")
+            sql.AppendLine("LEFT JOIN PrdSrv ON PrdSrv.NumProd_psc = ItensVenda.Produto_Itv")
+            sql.AppendLine("LEFT JOIN UnidadePer ON UnidadePer.Empresa_unid = ItensVenda.Empresa_itv")
+            sql.AppendLine("                    AND UnidadePer.Prod_unid = ItensVenda.Produto_Itv")
+            sql.AppendLine("                    AND UnidadePer.NumPer_unid = ItensVenda.CodPerson_Itv")
+            sql.AppendLine("WHERE " & CondicaoVendas(vendas, "ItensVenda.Empresa_itv", "ItensVenda.Obra_Itv", "ItensVenda.NumVend_Itv", parametros))
+
+            Dim itens As New Talledex.UAU.Repositorio.ItensVenda
+            itens.LoadFromSql(sql.ToString(), parametros)
+            Return itens.GetToList(Of ItensComDescricao)()
+        End Function
+
+        ''' <summary>
+        ''' The instalments to receive (ContasReceber) of the sales, by due date and general number.
+        ''' </summary>
+        Public Function ConsultarParcelasVenda(vendas As List(Of Talledex.UAU.Repositorio.VendasInfo)) As List(Of Talledex.UAU.Repositorio.ContasReceberInfo)
+            Dim parametros As New ListDictionary
+            Dim sql As New StringBuilder
+
+            sql.AppendLine("SELECT ContasReceber.*")
+            sql.AppendLine("FROM ContasReceber")
+            sql.AppendLine("WHERE " & CondicaoVendas(vendas, "ContasReceber.Empresa_prc", "ContasReceber.Obra_Prc", "ContasReceber.NumVend_prc", parametros))
+            sql.AppendLine("ORDER BY ContasReceber.Data_Prc, ContasReceber.NumParcGer_Prc")
+
+            Dim parcelas As New Talledex.UAU.Repositorio.ContasReceber
+            parcelas.LoadFromSql(sql.ToString(), parametros)
+            Return parcelas.GetToList(Of Talledex.UAU.Repositorio.ContasReceberInfo)()
+        End Function
+
+        ''' <summary>
+        ''' The open slips (RecebAuto.Status_Rea 0) of the instalments of the sales, with the slip's
+        ''' number, bank, due date and amount, and whether it is a hybrid slip (with Pix).
+        ''' </summary>
+        Public Function ConsultarBoletosParcelaVenda(vendas As List(Of Talledex.UAU.Repositorio.VendasInfo)) As List(Of BoletoComVenda)
+            Dim parametros As New ListDictionary
+            Dim sql As New StringBuilder
+
+            sql.AppendLine("SELECT RecebAuto.*, Boleto.SeuNum_Bol, Boleto.Banco_Bol, Boleto.DataVenc_bol, Boleto.ValDoc_Bol,")
+            sql.AppendLine("       CAST(CASE WHEN EXISTS (SELECT 1 FROM BoletoHibrido")
+            sql.AppendLine("                              WHERE BoletoHibrido.Banco_bhc = Boleto.Banco_Bol")
+            sql.AppendLine("                                AND BoletoHibrido.SeuNum_bhc = Boleto.SeuNum_Bol)")
+            sql.AppendLine("                 THEN 1 ELSE 0 END AS BIT) AS EhBoletoHibrido")
+            sql.AppendLine("FROM RecebAuto")
+            sql.AppendLine("INNER JOIN Boleto ON Boleto.SeuNum_Bol = RecebAuto.SeuNum_Rea AND Boleto.Banco_Bol = RecebAuto.Banco_Rea")
+            sql.AppendLine("WHERE RecebAuto.Status_Rea = 0")
+            sql.AppendLine("  AND " & CondicaoVendas(vendas, "RecebAuto.Empresa_rea", "RecebAuto.ObraPrc_Rea", "RecebAuto.NumVendPrc_Rea", parametros))
+
+            Dim recebAuto As New Talledex.UAU.Repositorio.RecebAuto
+            recebAuto.LoadFromSql(sql.ToString(), parametros)
+            Return recebAuto.GetToList(Of BoletoComVenda)()
+        End Function
+
+        ''' <summary>
+        ''' The instalments of the sales in an active Pix charge (PixTransacaoCob.StatusPixCob_Ptc 1),
+        ''' with the charge's txid, issuing bank, due date and total amount.
+        ''' </summary>
+        Public Function ConsultarPixParcelaVenda(vendas As List(Of Talledex.UAU.Repositorio.VendasInfo)) As List(Of PixComVenda)
+            Dim parametros As New ListDictionary
+            Dim sql As New StringBuilder
+
+            sql.AppendLine("SELECT PixTransacaoCobParcelas.*, PixTransacaoCob.Txid_Ptc, PixTransacaoCob.BancoPixEmissor_ptc,")
+            sql.AppendLine("       PixTransacaoCob.DataVencimento_Ptc, PixTransacaoCob.ValorTotalCob_Ptc")
+            sql.AppendLine("FROM PixTransacaoCobParcelas")
+            sql.AppendLine("INNER JOIN PixTransacaoCob ON PixTransacaoCob.Id_Ptc = PixTransacaoCobParcelas.Id_Ptc")
+            sql.AppendLine("WHERE PixTransacaoCob.StatusPixCob_Ptc = 1")
+            sql.AppendLine("  AND " & CondicaoVendas(vendas, "PixTransacaoCobParcelas.Empresa_Ptcp", "PixTransacaoCobParcelas.Obra_Ptcp", "PixTransacaoCobParcelas.NumVend_Ptcp", parametros))
+
+            Dim pix As New Talledex.UAU.Repositorio.PixTransacaoCobParcelas
+            pix.LoadFromSql(sql.ToString(), parametros)
+            Return pix.GetToList(Of PixComVenda)()
+        End Function
+
+        ''' <summary>
+        ''' "(empresa = @Empresa0 AND obra = @Obra0 AND venda = @Venda0) OR …" for the sales, their
+        ''' values added to parametros; "1 = 0" when there is no sale.
+        ''' </summary>
+        Private Function CondicaoVendas(vendas As List(Of Talledex.UAU.Repositorio.VendasInfo), colunaEmpresa As String, colunaObra As String, colunaVenda As String, parametros As ListDictionary) As String
+            Dim condicoes As New List(Of String)
+            For Each venda In vendas
+                Dim i As Integer = condicoes.Count
+                parametros.Add(Talledex.UAU.DAL.UAUADODBUtil.CriaADODBAParameter("@Empresa" & i, SqlDbType.SmallInt), venda.Empresa_ven)
+                parametros.Add(Talledex.UAU.DAL.UAUADODBUtil.CriaADODBAParameter("@Obra" & i, SqlDbType.VarChar, 5), venda.Obra_Ven)
+                parametros.Add(Talledex.UAU.DAL.UAUADODBUtil.CriaADODBAParameter("@Venda" & i, SqlDbType.Int), venda.Num_Ven)
+                condicoes.Add(String.Format("({0} = @Empresa{3} AND {1} = @Obra{3} AND {2} = @Venda{3})", colunaEmpresa, colunaObra, colunaVenda, i))
+            Next
+            If condicoes.Count = 0 Then Return "1 = 0"
+            Return "(" & String.Join(" OR ", condicoes) & ")"
+        End Function
+
+    End Class
+
+End Namespace
