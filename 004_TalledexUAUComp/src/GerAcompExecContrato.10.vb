@@ -40,7 +40,7 @@ Partial Public Class GerAcompExecContrato
 
             Using contratos As New GerContratos
                 ' The contract must accept item deletion before the stored record is even read.
-                validadeContrato = contratos.ContratoValidoParaAlteracaoDeItensOuAcompanhamentos(GerContratos.TipoAlteracao.Itens, Enumeradores.AcaoRegistro.Excluir, True, True, False, Nothing,
+                validadeContrato = contratos.ContratoValidoParaAlteracaoDeItensOuAcompanhamentos(TipoAlteracao.Itens, Enumeradores.AcaoRegistro.Excluir, True, True, False, Nothing,
                                                             acomp.Empresa_aec, acomp.Contrato_aec)
                 If validadeContrato.ContratoValido = False Then
                     validadeAcomp.AcompValido = False

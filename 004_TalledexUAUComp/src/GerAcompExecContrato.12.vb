@@ -168,7 +168,7 @@ Partial Public Class GerAcompExecContrato
 
         Try
             Using oGerPermissao As New GerPermissoes
-                validacao = oGerPermissao.UsuarioPossuiPermissao(usuarioLogado, empresaAtiva, acompServ.Obra, TelasUAU.OBACSERV, EnumPermissaoUAU.Exclusao)
+                validacao = oGerPermissao.UsuarioPossuiPermissao(usuarioLogado, empresaAtiva, acompServ.Obra, "OBACSERV", EnumPermissaoUAU.Exclusao)
 
                 If Not validacao.TemPermissao Then
                     resultadoValidacao.AcompValido = False
@@ -369,7 +369,7 @@ Partial Public Class GerAcompExecContrato
     ''' Rows that already have a measurement keep their quantity.
     ''' </summary>
     Private Function ZerarQtdeAcompExeContratoServicoSemMedicaoPorAcompanhamentoGeral(ByVal empresa As Short, ByVal contrato As Integer, ByVal servico As String, ByVal codAcomp As Integer, ByVal dataIniAec As String, ByVal dataFimAec As String, ByVal Porc_aec As Double, ByVal codAcompGeral As Integer, ByVal sequencia As String, ByVal codItem As String) As ResultadoExecucao
-        Dim oAcompExecContrato As New AcompanhamentoObra
+        Dim oAcompExecContrato As New AcompExecContrato
         Dim oResultado As New ResultadoExecucao
         Dim sql As New Text.StringBuilder
 
@@ -405,7 +405,7 @@ Partial Public Class GerAcompExecContrato
 
             ' The update commits only when Complete is reached. An exception from ExecuteSql
             ' leaves the scope without Complete, so nothing is committed.
-            Using scope As TransactionScope = Conexao.CreateTransactionScope
+            Using scope As New TransactionScope()
 
                 oAcompExecContrato.ExecuteSql(sql.ToString)
                 scope.Complete()

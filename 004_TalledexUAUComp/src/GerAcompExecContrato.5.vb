@@ -169,23 +169,23 @@ ByVal Sequencia_aec As String
             End With
 
             With stbSql
-                .AppendFormat("SELECT SUM(CAST({0} AS NUMERIC(18,{1}))) AS {0} ", Fields.Qtde_aec, qtdeCasaDec)
+                .AppendFormat("SELECT SUM(CAST({0} AS NUMERIC(18,{1}))) AS {0} ", _AcompExecContrato.ColumnNames.Qtde_aec, qtdeCasaDec)
                 .Append("FROM AcompExecContrato ")
-                .AppendFormat("WHERE {0} = {1} AND ", Fields.Empresa_aec, _AcompExecContrato.Parameters.Empresa_aec.Name)
-                .AppendFormat("{0} = {1} AND ", Fields.Contrato_aec, _AcompExecContrato.Parameters.Contrato_aec.Name)
-                .AppendFormat("{0} = {1} AND ", Fields.Serv_aec, _AcompExecContrato.Parameters.Serv_aec.Name)
-                .AppendFormat("{0} = {1} ", Fields.Item_aec, _AcompExecContrato.Parameters.Item_aec.Name)
+                .AppendFormat("WHERE {0} = {1} AND ", _AcompExecContrato.ColumnNames.Empresa_aec, _AcompExecContrato.Parameters.Empresa_aec.Name)
+                .AppendFormat("{0} = {1} AND ", _AcompExecContrato.ColumnNames.Contrato_aec, _AcompExecContrato.Parameters.Contrato_aec.Name)
+                .AppendFormat("{0} = {1} AND ", _AcompExecContrato.ColumnNames.Serv_aec, _AcompExecContrato.Parameters.Serv_aec.Name)
+                .AppendFormat("{0} = {1} ", _AcompExecContrato.ColumnNames.Item_aec, _AcompExecContrato.Parameters.Item_aec.Name)
 
                 If codAcomp > 0 Then
                     listaDeParam.Add(_AcompExecContrato.Parameters.Cod_aec, codAcomp)
-                    .AppendFormat(" AND {0} <> {1} ", Fields.Cod_aec, _AcompExecContrato.Parameters.Cod_aec.Name)
+                    .AppendFormat(" AND {0} <> {1} ", _AcompExecContrato.ColumnNames.Cod_aec, _AcompExecContrato.Parameters.Cod_aec.Name)
                 End If
 
                 If Not String.IsNullOrEmpty(codItem) Then
                     listaDeParam.Add(_AcompExecContrato.Parameters.CodItem_aec, codItem)
                     listaDeParam.Add(_AcompExecContrato.Parameters.Sequencia_aec, sequencia)
-                    .AppendFormat(" AND {0} = {1} ", Fields.CodItem_aec, _AcompExecContrato.Parameters.CodItem_aec.Name)
-                    .AppendFormat(" AND {0} = {1} ", Fields.Sequencia_aec, _AcompExecContrato.Parameters.Sequencia_aec.Name)
+                    .AppendFormat(" AND {0} = {1} ", _AcompExecContrato.ColumnNames.CodItem_aec, _AcompExecContrato.Parameters.CodItem_aec.Name)
+                    .AppendFormat(" AND {0} = {1} ", _AcompExecContrato.ColumnNames.Sequencia_aec, _AcompExecContrato.Parameters.Sequencia_aec.Name)
                 End If
             End With
 
@@ -193,9 +193,9 @@ ByVal Sequencia_aec As String
                 rs = entidade.LoadSqlRecordset(stbSql.ToString, listaDeParam, CommandTypeEnum.adCmdText)
 
                 If rs.RecordCount = 0 Then Return 0.0
-                If DirectCast(rs.Fields(Fields.Qtde_aec.ToString).Value, Object).Equals(DBNull.Value) Then Return 0.0
+                If DirectCast(rs.Fields(_AcompExecContrato.ColumnNames.Qtde_aec.ToString).Value, Object).Equals(DBNull.Value) Then Return 0.0
 
-                Return CDbl(rs.Fields(Fields.Qtde_aec.ToString).Value)
+                Return CDbl(rs.Fields(_AcompExecContrato.ColumnNames.Qtde_aec.ToString).Value)
             End Using
 
         Catch ex As Exception
@@ -227,11 +227,11 @@ ByVal Sequencia_aec As String
 
             With stbSql
                 ' PEGA A SOMA DAS QTDES
-                .AppendFormat("SELECT CAST(SUM(CAST({0} AS NUMERIC(18,{1}))) AS NUMERIC(18,{1})) AS {2} ", Fields.Qtde_aec, qtdeCasaDec, "QtdeAec")
+                .AppendFormat("SELECT CAST(SUM(CAST({0} AS NUMERIC(18,{1}))) AS NUMERIC(18,{1})) AS {2} ", _AcompExecContrato.ColumnNames.Qtde_aec, qtdeCasaDec, "QtdeAec")
                 .Append("FROM AcompExecContrato WHERE ")
-                .AppendFormat("{0} = {1} AND ", Fields.Contrato_aec, _AcompExecContrato.Parameters.Contrato_aec.Name)
-                .AppendFormat("{0} = {1} AND ", Fields.Serv_aec, _AcompExecContrato.Parameters.Serv_aec.Name)
-                .AppendFormat("{0} = {1}  ", Fields.Empresa_aec, _AcompExecContrato.Parameters.Empresa_aec.Name)
+                .AppendFormat("{0} = {1} AND ", _AcompExecContrato.ColumnNames.Contrato_aec, _AcompExecContrato.Parameters.Contrato_aec.Name)
+                .AppendFormat("{0} = {1} AND ", _AcompExecContrato.ColumnNames.Serv_aec, _AcompExecContrato.Parameters.Serv_aec.Name)
+                .AppendFormat("{0} = {1}  ", _AcompExecContrato.ColumnNames.Empresa_aec, _AcompExecContrato.Parameters.Empresa_aec.Name)
 
                 If codAcompGeral > 0 Then
                     strListaDeCodAcomp = obterCodigosAcompExeContratoConcatenadosPorAcompGeral(empresa,
@@ -242,27 +242,27 @@ ByVal Sequencia_aec As String
                 End If
 
                 If strListaDeCodAcomp <> "0" Then
-                    .AppendFormat("AND {0} IN ( {1} ) ", Fields.Cod_aec, strListaDeCodAcomp)
+                    .AppendFormat("AND {0} IN ( {1} ) ", _AcompExecContrato.ColumnNames.Cod_aec, strListaDeCodAcomp)
                 End If
 
                 If Not itemCont = 0 Then
-                    .AppendFormat("AND {0} = ( {1} ) ", Fields.Item_aec, itemCont)
+                    .AppendFormat("AND {0} = ( {1} ) ", _AcompExecContrato.ColumnNames.Item_aec, itemCont)
                 End If
 
                 If Not String.IsNullOrEmpty(sequencia.Trim) AndAlso
                    tipoItemAcomp = TipoItemAcompanhamento.Pai AndAlso
                    sequencia.Trim <> "0" Then
                     listaDeParam.Add(_AcompExecContrato.Parameters.Sequencia_aec, sequencia.Trim)
-                    .AppendFormat("AND {0} LIKE {1} + '%' ", Fields.Sequencia_aec, _AcompExecContrato.Parameters.Sequencia_aec.Name)
+                    .AppendFormat("AND {0} LIKE {1} + '%' ", _AcompExecContrato.ColumnNames.Sequencia_aec, _AcompExecContrato.Parameters.Sequencia_aec.Name)
                 ElseIf Not String.IsNullOrEmpty(sequencia.Trim) AndAlso
                     tipoItemAcomp = TipoItemAcompanhamento.Filho Then
                     listaDeParam.Add(_AcompExecContrato.Parameters.Sequencia_aec, sequencia.Trim)
-                    .AppendFormat("AND {0} = {1} ", Fields.Sequencia_aec, _AcompExecContrato.Parameters.Sequencia_aec.Name)
+                    .AppendFormat("AND {0} = {1} ", _AcompExecContrato.ColumnNames.Sequencia_aec, _AcompExecContrato.Parameters.Sequencia_aec.Name)
                 End If
 
                 If Not String.IsNullOrEmpty(coditemEst) Then
                     listaDeParam.Add(_AcompExecContrato.Parameters.CodItem_aec, coditemEst.Trim)
-                    .AppendFormat("AND {0} = ( {1} ) ", Fields.CodItem_aec, _AcompExecContrato.Parameters.CodItem_aec.Name)
+                    .AppendFormat("AND {0} = ( {1} ) ", _AcompExecContrato.ColumnNames.CodItem_aec, _AcompExecContrato.Parameters.CodItem_aec.Name)
                 End If
 
                 If Not String.IsNullOrEmpty(codItemPaiEst) Then
@@ -319,11 +319,11 @@ ByVal Sequencia_aec As String
 
             With stbSql
                 ' PEGA A SOMA DAS QTDES
-                .AppendFormat("SELECT CAST(SUM(CAST({0} AS NUMERIC(18,{1}))) AS NUMERIC(18,{1})) AS {2} ", Fields.Qtde_aec, qtdeCasaDec, "QtdeAec")
+                .AppendFormat("SELECT CAST(SUM(CAST({0} AS NUMERIC(18,{1}))) AS NUMERIC(18,{1})) AS {2} ", _AcompExecContrato.ColumnNames.Qtde_aec, qtdeCasaDec, "QtdeAec")
                 .Append("FROM AcompExecContrato WHERE ")
-                .AppendFormat("{0} = {1} AND ", Fields.Contrato_aec, _AcompExecContrato.Parameters.Contrato_aec.Name)
-                .AppendFormat("{0} = {1} AND ", Fields.Serv_aec, _AcompExecContrato.Parameters.Serv_aec.Name)
-                .AppendFormat("{0} = {1}  ", Fields.Empresa_aec, _AcompExecContrato.Parameters.Empresa_aec.Name)
+                .AppendFormat("{0} = {1} AND ", _AcompExecContrato.ColumnNames.Contrato_aec, _AcompExecContrato.Parameters.Contrato_aec.Name)
+                .AppendFormat("{0} = {1} AND ", _AcompExecContrato.ColumnNames.Serv_aec, _AcompExecContrato.Parameters.Serv_aec.Name)
+                .AppendFormat("{0} = {1}  ", _AcompExecContrato.ColumnNames.Empresa_aec, _AcompExecContrato.Parameters.Empresa_aec.Name)
 
                 If codAcompGeral > 0 Then
                     strListaDeCodAcomp = obterCodigosAcompExeContratoConcatenadosPorServicoAcompGeral(empresa,
@@ -335,19 +335,19 @@ ByVal Sequencia_aec As String
                 End If
 
                 If strListaDeCodAcomp <> "0" Then
-                    .AppendFormat("AND {0} IN ( {1} ) ", Fields.Cod_aec, strListaDeCodAcomp)
+                    .AppendFormat("AND {0} IN ( {1} ) ", _AcompExecContrato.ColumnNames.Cod_aec, strListaDeCodAcomp)
                 End If
 
                 If itemCont <> 0 Then
-                    .AppendFormat("AND {0} = ( {1} ) ", Fields.Item_aec, itemCont)
+                    .AppendFormat("AND {0} = ( {1} ) ", _AcompExecContrato.ColumnNames.Item_aec, itemCont)
                 End If
 
-                .AppendFormat("AND {0} IN ( {1} ) ", Fields.DtInicio_aec, dataIniAec)
-                .AppendFormat("AND {0} IN ( {1} ) ", Fields.DtFim_aec, dataFimAec)
-                .AppendFormat("AND {0} IN ( {1} ) ", Fields.Porc_aec, Porc_aec)
+                .AppendFormat("AND {0} IN ( {1} ) ", _AcompExecContrato.ColumnNames.DtInicio_aec, dataIniAec)
+                .AppendFormat("AND {0} IN ( {1} ) ", _AcompExecContrato.ColumnNames.DtFim_aec, dataFimAec)
+                .AppendFormat("AND {0} IN ( {1} ) ", _AcompExecContrato.ColumnNames.Porc_aec, Porc_aec)
 
                 If codMedicao > 0 Then
-                    .AppendFormat("AND {0} IN ( {1} ) ", Fields.CodMed_aec, codMedicao)
+                    .AppendFormat("AND {0} IN ( {1} ) ", _AcompExecContrato.ColumnNames.CodMed_aec, codMedicao)
                 End If
 
 
@@ -355,11 +355,11 @@ ByVal Sequencia_aec As String
                    tipoItemAcomp = TipoItemAcompanhamento.Pai AndAlso
                    sequencia.Trim <> "0" Then
                     listaDeParam.Add(_AcompExecContrato.Parameters.Sequencia_aec, sequencia.Trim)
-                    .AppendFormat("AND {0} LIKE {1} + '%' ", Fields.Sequencia_aec, _AcompExecContrato.Parameters.Sequencia_aec.Name)
+                    .AppendFormat("AND {0} LIKE {1} + '%' ", _AcompExecContrato.ColumnNames.Sequencia_aec, _AcompExecContrato.Parameters.Sequencia_aec.Name)
                 ElseIf Not String.IsNullOrEmpty(sequencia.Trim) AndAlso
                     tipoItemAcomp = TipoItemAcompanhamento.Filho Then
                     listaDeParam.Add(_AcompExecContrato.Parameters.Sequencia_aec, sequencia.Trim)
-                    .AppendFormat("AND {0} = {1} ", Fields.Sequencia_aec, _AcompExecContrato.Parameters.Sequencia_aec.Name)
+                    .AppendFormat("AND {0} = {1} ", _AcompExecContrato.ColumnNames.Sequencia_aec, _AcompExecContrato.Parameters.Sequencia_aec.Name)
                 End If
             End With
 

@@ -147,33 +147,33 @@ ByVal QtdDigitada As Double) As ResultadoExecucao
 
                 ' Contracts, contract items, companies and sites are inner joins, so a record
                 ' without a matching row in any of them is left out.
-                Acomp.Joins.Add(Contratos.Parameters.TableName, JoinParameter.enumJoinType.Inner)
-                Acomp.Joins(Contratos.Parameters.TableName).Empresa_aec.JoinColumn = Contratos.ColumnNames.Empresa_cont
-                Acomp.Joins(Contratos.Parameters.TableName).Contrato_aec.JoinColumn = Contratos.ColumnNames.Cod_cont
+                Acomp.Joins.Add(Contratos.TablesNames.Contratos, JoinParameter.enumJoinType.Inner)
+                Acomp.Joins(Contratos.TablesNames.Contratos).Empresa_aec.JoinColumn = Contratos.ColumnNames.Empresa_cont
+                Acomp.Joins(Contratos.TablesNames.Contratos).Contrato_aec.JoinColumn = Contratos.ColumnNames.Cod_cont
 
-                Acomp.Joins.Add(ItensContrato.Parameters.TableName, JoinParameter.enumJoinType.Inner)
-                Acomp.Joins(ItensContrato.Parameters.TableName).Empresa_aec.JoinColumn = ItensContrato.ColumnNames.Empresa_itens
-                Acomp.Joins(ItensContrato.Parameters.TableName).Contrato_aec.JoinColumn = ItensContrato.ColumnNames.Contrato_itens
-                Acomp.Joins(ItensContrato.Parameters.TableName).Serv_aec.JoinColumn = ItensContrato.ColumnNames.Serv_itens
-                Acomp.Joins(ItensContrato.Parameters.TableName).Item_aec.JoinColumn = ItensContrato.ColumnNames.Item_itens
-                Acomp.Joins(ItensContrato.Parameters.TableName).AddResultColumn(ItensContrato.ColumnNames.Descr_itens)
+                Acomp.Joins.Add(ItensContrato.TablesNames.ItensContrato, JoinParameter.enumJoinType.Inner)
+                Acomp.Joins(ItensContrato.TablesNames.ItensContrato).Empresa_aec.JoinColumn = ItensContrato.ColumnNames.Empresa_itens
+                Acomp.Joins(ItensContrato.TablesNames.ItensContrato).Contrato_aec.JoinColumn = ItensContrato.ColumnNames.Contrato_itens
+                Acomp.Joins(ItensContrato.TablesNames.ItensContrato).Serv_aec.JoinColumn = ItensContrato.ColumnNames.Serv_itens
+                Acomp.Joins(ItensContrato.TablesNames.ItensContrato).Item_aec.JoinColumn = ItensContrato.ColumnNames.Item_itens
+                Acomp.Joins(ItensContrato.TablesNames.ItensContrato).AddResultColumn(ItensContrato.ColumnNames.Descr_itens)
 
-                Acomp.Joins.Add(Empresas.Parameters.TableName, JoinParameter.enumJoinType.Inner)
-                Acomp.Joins(Empresas.Parameters.TableName).Empresa_aec.JoinColumn = Empresas.ColumnNames.Codigo_emp
-                Acomp.Joins(Empresas.Parameters.TableName).AddResultColumn(Empresas.ColumnNames.Desc_emp)
+                Acomp.Joins.Add(Empresas.TablesNames.Empresas, JoinParameter.enumJoinType.Inner)
+                Acomp.Joins(Empresas.TablesNames.Empresas).Empresa_aec.JoinColumn = Empresas.ColumnNames.Codigo_emp
+                Acomp.Joins(Empresas.TablesNames.Empresas).AddResultColumn(Empresas.ColumnNames.Desc_emp)
 
-                Acomp.Joins.Add(Obras.Parameters.TableName, JoinParameter.enumJoinType.Inner)
+                Acomp.Joins.Add(Obras.TablesNames.Obras, JoinParameter.enumJoinType.Inner)
                 ' Sites are matched through the contract's site and company, not through columns
                 ' of the progress record.
-                Acomp.Joins(Obras.Parameters.TableName).AddJoinCondition(Acomp.Joins(Contratos.Parameters.TableName), Contratos.Parameters.Obra_cont, Operand.Equal).JoinColumn = Obras.ColumnNames.Cod_obr
-                Acomp.Joins(Obras.Parameters.TableName).AddJoinCondition(Acomp.Joins(Contratos.Parameters.TableName), Contratos.Parameters.Empresa_cont, Operand.Equal).JoinColumn = Obras.ColumnNames.Empresa_obr
+                Acomp.Joins(Obras.TablesNames.Obras).AddJoinCondition(Acomp.Joins(Contratos.TablesNames.Contratos), Contratos.Parameters.Obra_cont, Operand.Equal).JoinColumn = Obras.ColumnNames.Cod_obr
+                Acomp.Joins(Obras.TablesNames.Obras).AddJoinCondition(Acomp.Joins(Contratos.TablesNames.Contratos), Contratos.Parameters.Empresa_cont, Operand.Equal).JoinColumn = Obras.ColumnNames.Empresa_obr
 
                 ' Left join, so a contract without a person still returns its records.
-                Acomp.Joins.Add(Pessoas.Parameters.TableName, JoinParameter.enumJoinType.Left)
-                Acomp.Joins(Pessoas.Parameters.TableName).AddJoinCondition(Acomp.Joins(Contratos.Parameters.TableName), Contratos.Parameters.CodPes_cont, Operand.Equal).JoinColumn = Pessoas.ColumnNames.Cod_pes
+                Acomp.Joins.Add(Pessoas.TablesNames.Pessoas, JoinParameter.enumJoinType.Left)
+                Acomp.Joins(Pessoas.TablesNames.Pessoas).AddJoinCondition(Acomp.Joins(Contratos.TablesNames.Contratos), Contratos.Parameters.CodPes_cont, Operand.Equal).JoinColumn = Pessoas.ColumnNames.Cod_pes
 
-                Acomp.Joins.Add(ItensDeEstrutura.Parameters.TableName, JoinParameter.enumJoinType.Left)
-                Acomp.Joins(ItensDeEstrutura.Parameters.TableName).CodItem_aec.JoinColumn = ItensDeEstrutura.ColumnNames.Codigo_cger
+                Acomp.Joins.Add(ItensDeEstrutura.TablesNames.ItensDeEstrutura, JoinParameter.enumJoinType.Left)
+                Acomp.Joins(ItensDeEstrutura.TablesNames.ItensDeEstrutura).CodItem_aec.JoinColumn = ItensDeEstrutura.ColumnNames.Codigo_cger
 
                 ' The three-part key "company|contract|code", e.g. "1|250|3", is matched as a
                 ' whole string. In that case the empresa argument and numContratoCodAcomp are not

@@ -277,7 +277,7 @@ Partial Public Class GerAcompExecContrato
 
 			Dim objGerContratos As New GerContratos
 			' Contract validity is checked once, using the first item's company and contract.
-			Dim validadeContrato As AcompContrato.ValidadeContrato = objGerContratos.ContratoValidoParaAlteracaoDeItensOuAcompanhamentos(GerContratos.TipoAlteracao.Acompanhamentos, Enumeradores.AcaoRegistro.Inserir, True, False, validacaoApp, dataInicioApp, acompanhamentos.ListaAcomp.Item(0).Empresa_aec, acompanhamentos.ListaAcomp.Item(0).Contrato_aec, Nothing, 0, "", dataFimApp)
+			Dim validadeContrato As AcompContrato.ValidadeContrato = objGerContratos.ContratoValidoParaAlteracaoDeItensOuAcompanhamentos(TipoAlteracao.Acompanhamentos, Enumeradores.AcaoRegistro.Inserir, True, False, validacaoApp, dataInicioApp, acompanhamentos.ListaAcomp.Item(0).Empresa_aec, acompanhamentos.ListaAcomp.Item(0).Contrato_aec, Nothing, 0, "", dataFimApp)
 			If Not validadeContrato.ContratoValido Then
 				validadeAcomp.AcompValido = False
 				validadeAcomp.MensValidacao = validadeContrato.MensValidacao

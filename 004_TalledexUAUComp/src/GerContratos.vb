@@ -3,7 +3,7 @@ Imports Talledex.UAU.Repositorio
 ''' <summary>
 ''' Rules of the service contracts (table Contratos).
 ''' </summary>
-Public Class GerContratos
+Partial Public Class GerContratos
     Implements IDisposable
 
     ''' <summary>

@@ -1974,4 +1974,23 @@ Public Class GerPlanejamento
         End Try
     End Function
 
+    ''' <summary>
+    ''' The description of the item of the planning (the PlanTotal line of the item with no service,
+    ''' under which its services stand); an empty string when the item has none.
+    ''' </summary>
+    Public Function BuscarDescricaoItemPaiPl(ByVal empresa As Integer, ByVal obra As String, ByVal contrato As Integer, ByVal produto As Integer, ByVal item As String) As String
+        Dim parametros As New System.Collections.Specialized.ListDictionary
+        parametros.Add(Repositorio.PlanTotal.Parameters.Empresa_plt, empresa)
+        parametros.Add(Repositorio.PlanTotal.Parameters.Obra_plt, obra)
+        parametros.Add(Repositorio.PlanTotal.Parameters.Contrato_plt, contrato)
+        parametros.Add(Repositorio.PlanTotal.Parameters.Prod_plt, produto)
+        parametros.Add(Repositorio.PlanTotal.Parameters.Item_plt, item)
+        Using oPlanTotal As New Repositorio.PlanTotal
+            oPlanTotal.LoadFromSql("SELECT TOP 1 Descr_plt FROM PlanTotal WHERE Empresa_plt = @Empresa_plt AND Obra_plt = @Obra_plt " &
+                                   "AND Contrato_plt = @Contrato_plt AND Prod_plt = @Prod_plt AND Item_plt = @Item_plt AND ISNULL(Serv_plt, '') = ''", parametros)
+            If oPlanTotal.RowCount = 0 OrElse oPlanTotal.IsColumnNull("Descr_plt") Then Return ""
+            Return oPlanTotal.Descr_plt & ""
+        End Using
+    End Function
+
 End Class

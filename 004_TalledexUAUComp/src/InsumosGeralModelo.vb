@@ -264,4 +264,10 @@ Public Class InsumosGeralModelo
             composicoesSubstituir.Add(composicaoSubstituir)
     End Sub
 
+    ''' <summary>
+    ''' The material named to take this one's place in the compositions; Nothing or empty when none.
+    ''' A batch update refuses to inactivate a material that carries one.
+    ''' </summary>
+    Public Property codigoInsumoSubstituir As String
+
 End Class

@@ -77,4 +77,10 @@ Public Class UnidadeInsumo
             _unidadeAtiva = value
         End Set
     End Property
+
+    ''' <summary>
+    ''' True when the unit is inactive in the units register (Unidade): a batch update refuses to add
+    ''' such a unit to a material. Whoever fills the unit sets it; False by default.
+    ''' </summary>
+    Public Property Inativo As Boolean
 End Class

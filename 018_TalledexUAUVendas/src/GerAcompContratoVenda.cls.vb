@@ -262,7 +262,7 @@ Public Class GerAcompContratoVenda
     ''' but non-null, and the return value is still the sum of the taxes to be deducted.
     ''' </summary>
     Private Function RetornaImpostosDoProduto(ByRef dtoProduto As DTOProdutoContratoVenda, detalharImpostos As Boolean) As Double
-        Dim infoImposto As AliquotaImpostoCodigoServicoFiscal
+        Dim infoImposto As Fiscal.AliquotaImpostoCodigoServicoFiscal
         infoImposto = New GerCodigoServicos().BuscaConfiguracaoImpostosCodigoServicoFiscal(dtoProduto.Empresa, dtoProduto.Cliente, dtoProduto.IdServicoFiscal, dtoProduto.Municipio, dtoProduto.Municipio, TipoNotaFiscais.NF2AVista, TipoPessoa.Juridica, "", "")
 
         Try

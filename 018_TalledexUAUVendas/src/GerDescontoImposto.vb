@@ -33,7 +33,7 @@ Public Class GerDescontoImposto
             SQL.AppendLine(String.Format("    AND NumVend_vdih = {0}", numVenda))
             SQL.AppendLine(String.Format("    AND NumVhist_vdih = {0}", numVhist))
 
-            Return oVendaDescontoImpHist.LoadSqlRecordset(SQL.ToString, enuComandType:=CommandTypeEnum.adCmdText)
+            Return oVendaDescontoImpHist.LoadSqlRecordset(SQL.ToString, commandType:=CommandTypeEnum.adCmdText)
 
         Catch ex As Exception
             Throw
@@ -511,7 +511,7 @@ Public Class GerDescontoImposto
                     ' This check writes to the database. The RecebAuto statement built by
                     ' AtualizarStatusRecebAuto is run immediately, not returned to the caller.
                     NSql = compBoleto.AtualizarStatusRecebAuto(empresa, obra, numVen, parc, numParcGer, tipoParc, _
-                                                               0, "", 0, 0, ocorrExc, usuario)
+                                                               0, "", 0, 0, ocorrExc, usuario, False)
 
                     oRecebAuto.ExecuteSql(NSql, vntRecordsAffected:=0)
 
@@ -933,7 +933,7 @@ Public Class GerDescontoImposto
                     If configuracaoImpostosCodigoDeServico.DeduzirNfIRRF_csf Then
                         Dim valorDescontoImpostoIRFF = New ObjetosDeNegocio.Venda.DescontoDeImposto
                         With valorDescontoImpostoIRFF
-                            .TipoImposto = Fiscal.TiposDeImpostos.IRRF
+                            .TipoImposto = Fiscal.TiposDeImpostoNotaFiscal.IRRF
                             valorMinimo = oFiscal.NFPreencherValorMinimoDosImpostos(codigoEmpresa, .TipoImposto)
                             .ValorBase = baseDeCalculo
                             .CAP = configuracaoImpostosCodigoDeServico.IRRF_CAPSERVICO
@@ -955,7 +955,7 @@ Public Class GerDescontoImposto
                     If configuracaoImpostosCodigoDeServico.DeduzirNfPIS_csf Then
                         Dim valorDescontoImpostoPIS = New ObjetosDeNegocio.Venda.DescontoDeImposto
                         With valorDescontoImpostoPIS
-                            .TipoImposto = Fiscal.TiposDeImpostos.PIS
+                            .TipoImposto = Fiscal.TiposDeImpostoNotaFiscal.PIS
                             .ValorBase = baseDeCalculo
                             .CAP = configuracaoImpostosCodigoDeServico.PIS_CAPSERVICO
                             .Aliquota = configuracaoImpostosCodigoDeServico.PorcPIS_csf
@@ -985,7 +985,7 @@ Public Class GerDescontoImposto
                     If configuracaoImpostosCodigoDeServico.DeduzirNfCOFINS_csf Then
                         Dim valorDescontoImpostoCOFINS = New ObjetosDeNegocio.Venda.DescontoDeImposto
                         With valorDescontoImpostoCOFINS
-                            .TipoImposto = Fiscal.TiposDeImpostos.COFINS
+                            .TipoImposto = Fiscal.TiposDeImpostoNotaFiscal.COFINS
                             valorMinimo = oFiscal.NFPreencherValorMinimoDosImpostos(codigoEmpresa, configuracaoImpostosCodigoDeServico.TipoImposto_COFINS)
                             .ValorBase = baseDeCalculo
                             .CAP = configuracaoImpostosCodigoDeServico.COFINS_CAPSERVICO
@@ -1014,7 +1014,7 @@ Public Class GerDescontoImposto
                     If configuracaoImpostosCodigoDeServico.DeduzirNfCSLL_csf Then
                         Dim valorDescontoImpostoCSLL = New ObjetosDeNegocio.Venda.DescontoDeImposto
                         With valorDescontoImpostoCSLL
-                            .TipoImposto = Fiscal.TiposDeImpostos.CSLL
+                            .TipoImposto = Fiscal.TiposDeImpostoNotaFiscal.CSLL
                             valorMinimo = oFiscal.NFPreencherValorMinimoDosImpostos(codigoEmpresa, configuracaoImpostosCodigoDeServico.TipoImposto_CSLL)
                             .ValorBase = baseDeCalculo
                             .CAP = configuracaoImpostosCodigoDeServico.CSLL_CAPSERVICO
@@ -1044,7 +1044,7 @@ Public Class GerDescontoImposto
                     If configuracaoImpostosCodigoDeServico.DeduzirNfINSS_csf Then
                         Dim valorDescontoImpostoINSS = New ObjetosDeNegocio.Venda.DescontoDeImposto
                         With valorDescontoImpostoINSS
-                            .TipoImposto = Fiscal.TiposDeImpostos.INSS
+                            .TipoImposto = Fiscal.TiposDeImpostoNotaFiscal.INSS
                             valorMinimo = oFiscal.NFPreencherValorMinimoDosImpostos(codigoEmpresa, .TipoImposto)
                             .ValorBase = baseDeCalculo
                             .CAP = configuracaoImpostosCodigoDeServico.INSS_CAPSERVICO
@@ -1062,7 +1062,7 @@ Public Class GerDescontoImposto
                     If configuracaoImpostosCodigoDeServico.DeduzirNfISS_csfp Then
                         Dim valorDescontoImpostoISS = New ObjetosDeNegocio.Venda.DescontoDeImposto
                         With valorDescontoImpostoISS
-                            .TipoImposto = Fiscal.TiposDeImpostos.ISS
+                            .TipoImposto = Fiscal.TiposDeImpostoNotaFiscal.ISS
                             valorMinimo = oFiscal.NFPreencherValorMinimoDosImpostos(codigoEmpresa, .TipoImposto)
                             .ValorBase = baseDeCalculo
                             .CAP = configuracaoImpostosCodigoDeServico.ISS_CAPSERVICO
@@ -1082,7 +1082,7 @@ Public Class GerDescontoImposto
                         Dim valorDescontoImpostoIRFF = New ObjetosDeNegocio.Venda.DescontoDeImposto
                         With valorDescontoImpostoIRFF
 
-                            .TipoImposto = CByte(Fiscal.TiposDeImpostos.IRRF)
+                            .TipoImposto = CByte(Fiscal.TiposDeImpostoNotaFiscal.IRRF)
                             valorMinimo = oFiscal.NFPreencherValorMinimoDosImpostos(codigoEmpresa, .TipoImposto)
                             .ValorBase = baseDeCalculo
                             .CAP = configuracaoImpostosCodigoDeServico.IRRF_CAPSERVICO
@@ -1106,7 +1106,7 @@ Public Class GerDescontoImposto
                     If configuracaoImpostosCodigoDeServico.DeduzirNfINSS_csf Then
                         Dim valorDescontoImpostoINSS = New ObjetosDeNegocio.Venda.DescontoDeImposto
                         With valorDescontoImpostoINSS
-                            .TipoImposto = CByte(Fiscal.TiposDeImpostos.INSS)
+                            .TipoImposto = CByte(Fiscal.TiposDeImpostoNotaFiscal.INSS)
                             valorMinimo = oFiscal.NFPreencherValorMinimoDosImpostos(codigoEmpresa, .TipoImposto)
                             .ValorBase = baseDeCalculo
                             .CAP = configuracaoImpostosCodigoDeServico.INSS_CAPSERVICO
@@ -1126,7 +1126,7 @@ Public Class GerDescontoImposto
                     If configuracaoImpostosCodigoDeServico.DeduzirNfISS_csfp Then
                         Dim valorDescontoImpostoISS = New ObjetosDeNegocio.Venda.DescontoDeImposto
                         With valorDescontoImpostoISS
-                            .TipoImposto = CByte(Fiscal.TiposDeImpostos.ISS)
+                            .TipoImposto = CByte(Fiscal.TiposDeImpostoNotaFiscal.ISS)
                             valorMinimo = oFiscal.NFPreencherValorMinimoDosImpostos(codigoEmpresa, .TipoImposto)
                             .ValorBase = baseDeCalculo
                             .CAP = configuracaoImpostosCodigoDeServico.ISS_CAPSERVICO
@@ -1151,14 +1151,14 @@ Public Class GerDescontoImposto
                 ''Removendo Cofins, Csll, Pis quando somados os valores dos impostos não alcançarem a vlr minimo estipulado
                 If cimpCalculoPIS And cimpCalculoCofins And cimpCalculoCsll Then
                     ' Recupera o valor de CSRF
-                    valorMinimo = oFiscal.NFPreencherValorMinimoDosImpostos(codigoEmpresa, Fiscal.TiposDeImpostos.CSRF)
+                    valorMinimo = oFiscal.NFPreencherValorMinimoDosImpostos(codigoEmpresa, Fiscal.TiposDeImpostoNotaFiscal.CSRF)
                     ' This applies only when PIS, COFINS and CSLL all came through the CSRF path.
                     ' If CalcularValorCSRF of their three amounts is below the CSRF minimum, all
                     ' three are zeroed and dropped, while IRRF, INSS and ISS stay.
                     If oConfiguraCodigoServicos.CalcularValorCSRF(vlrPis, vlrCofins, vlrCsll) < valorMinimo Then
                         For Each vendasDesconto In valoresVendasDescontos
                             Select Case CByte(vendasDesconto.TipoImposto)
-                                Case Fiscal.TiposDeImpostos.CSLL, Fiscal.TiposDeImpostos.COFINS, Fiscal.TiposDeImpostos.PIS
+                                Case Fiscal.TiposDeImpostoNotaFiscal.CSLL, Fiscal.TiposDeImpostoNotaFiscal.COFINS, Fiscal.TiposDeImpostoNotaFiscal.PIS
                                     ''Pis, Cofins, Csll, não deve ser retido
                                     vendasDesconto.ValImposto = 0
                             End Select

@@ -122,7 +122,7 @@ Public Class AtualizacaoComposicoesEmLote
         Dim busEntGerCw As New SqlClientEntity
         Try
             Using gerPermissoes As New UAU.Comp.GerPermissoes()
-                Dim validacao As Comp.Seguranca.ValidadePermissao = gerPermissoes.UsuarioPossuiPermissao(usuario, "ALACORDOUF", EnumPermissaoUAU.LEITURA)
+                Dim validacao As Comp.Seguranca.ValidadePermissao = gerPermissoes.UsuarioPossuiPermissao(usuario, "ALACORDOUF", EnumPermissaoUAU.Consulta)
                 If Not validacao.TemPermissao Then
                     result.Mensagem = validacao.MensValidacao.ToString()
                     Return result
@@ -425,7 +425,7 @@ Public Class AtualizacaoComposicoesEmLote
         Dim result As New ResultadoExecucao
         Try
             Using gerPermissoes As New UAU.Comp.GerPermissoes()
-                Dim validacao As Comp.Seguranca.ValidadePermissao = gerPermissoes.UsuarioPossuiPermissao(usuario, "ALACORDOUF", EnumPermissaoUAU.GRAVACAO)
+                Dim validacao As Comp.Seguranca.ValidadePermissao = gerPermissoes.UsuarioPossuiPermissao(usuario, "ALACORDOUF", EnumPermissaoUAU.Alteracao)
                 If Not validacao.TemPermissao Then
                     result.Mensagem = validacao.MensValidacao.ToString()
                     Return result
@@ -559,8 +559,8 @@ Public Class AtualizacaoComposicoesEmLote
             ' The comment and the attachment update use the same key, so both refer to the same
             ' composition.
             textoChave = $"CompGeral {servico.CodServ_acsuf}"
-            sqlGrav.AppendLine(gerAnexo.GerarSqlInserirComentario(servico.Usr_acsuf, 0, GerAnexo.TipoComentario.AlteracaoRegistro, textoChave, detalhesLog.ToString()))
-            sqlGrav.AppendLine(gerAnexo.MontarOuExecutarSqlParaAtualizacaoDoCampoAnexo(GerAnexo.TipoAnexo.ComentarioOS, textoChave, "", GerAnexo.TipoAtualizacaoAnexo.AlteracaoRegistro))
+            sqlGrav.AppendLine(gerAnexo.GerarSqlInserirComentario(servico.Usr_acsuf, 0, GerAnexo.TipoComentario.Interna, textoChave, detalhesLog.ToString()))
+            sqlGrav.AppendLine(gerAnexo.MontarOuExecutarSqlParaAtualizacaoDoCampoAnexo(GerAnexo.TipoAnexo.Comentario, textoChave, "", GerAnexo.TipoAtualizacaoAnexo.Adiciona, False))
             Return sqlGrav.ToString
         Catch ex As Exception
             Throw
@@ -885,7 +885,7 @@ Public Class AtualizacaoComposicoesEmLote
             EventosAcoesValue.onExecutarAcao($"Carregando excel com os dados das composições para atualização")
             'Verificar se o usuário tem permissão de acessar a função do menu "Atualizar em Massa"
             Using gerPermissoes As New UAU.Comp.GerPermissoes()
-                Dim validacao As Comp.Seguranca.ValidadePermissao = gerPermissoes.UsuarioPossuiPermissao(usuario, "OBCOMGER", EnumPermissaoUAU.LEITURA)
+                Dim validacao As Comp.Seguranca.ValidadePermissao = gerPermissoes.UsuarioPossuiPermissao(usuario, "OBCOMGER", EnumPermissaoUAU.Consulta)
                 If Not validacao.TemPermissao Then
                     result.Mensagem = validacao.MensValidacao.ToString()
                     Return result
@@ -946,7 +946,7 @@ Public Class AtualizacaoComposicoesEmLote
 
         Try
             Using gerPermissoes As New UAU.Comp.GerPermissoes()
-                Dim validacao As Comp.Seguranca.ValidadePermissao = gerPermissoes.UsuarioPossuiPermissao(info.usuario, "OBCOMGER", EnumPermissaoUAU.GRAVACAO)
+                Dim validacao As Comp.Seguranca.ValidadePermissao = gerPermissoes.UsuarioPossuiPermissao(info.usuario, "OBCOMGER", EnumPermissaoUAU.Alteracao)
                 If Not validacao.TemPermissao Then
                     result.Mensagem = validacao.MensValidacao.ToString()
                     Return result
@@ -991,7 +991,7 @@ Public Class AtualizacaoComposicoesEmLote
 
             'Verificar se o usuário tem permissão
             Using gerPermissoes As New UAU.Comp.GerPermissoes
-                Dim validacao As Comp.Seguranca.ValidadePermissao = gerPermissoes.UsuarioPossuiPermissao(usuario, "OBCOMGER", EnumPermissaoUAU.GRAVACAO)
+                Dim validacao As Comp.Seguranca.ValidadePermissao = gerPermissoes.UsuarioPossuiPermissao(usuario, "OBCOMGER", EnumPermissaoUAU.Alteracao)
                 If Not validacao.TemPermissao Then
                     result.Mensagem = validacao.MensValidacao.ToString()
                     Return result
@@ -1371,9 +1371,9 @@ Public Class AtualizacaoComposicoesEmLote
                     info.CAP = info.CAP.Trim
                     Dim cap As New Repositorio.CAP
 
-                    ' Only approved CAPs are looked up, so a CAP awaiting approval is reported as
-                    ' not registered.
-                    cap = gerCategoria.ConsultarCAP(info.CAP, 0, EnumStatus.APROVADO)
+                    ' Active and inactive CAPs are both looked up, so an unknown CAP and an inactive one
+                    ' each get their own message.
+                    cap = gerCategoria.ConsultarCAP(info.CAP, 0, EnumStatus.Ambos)
                     If cap.RowCount = 0 Then
                         resultado.Mensagem = $"O CAP informado {info.CAP} não está cadastrado no sistema, verifique"
                     ElseIf cap.AtInat_cger = 1 Then 'verifica se o cap é inativo
@@ -1418,7 +1418,7 @@ Public Class AtualizacaoComposicoesEmLote
                     info.CAPEstorno = info.CAPEstorno.Trim
                     Dim cap As New Repositorio.CAP
 
-                    cap = gerCategoria.ConsultarCAP(info.CAPEstorno, 0, EnumStatus.APROVADO)
+                    cap = gerCategoria.ConsultarCAP(info.CAPEstorno, 0, EnumStatus.Ambos)
                     If cap.RowCount = 0 Then
                         resultado.Mensagem = $"O CAP de estorno informado {info.CAPEstorno} não está cadastrado no sistema, verifique"
                     ElseIf cap.AtInat_cger = 1 Then 'verifica se o cap é inativo
@@ -1437,8 +1437,8 @@ Public Class AtualizacaoComposicoesEmLote
                     info.CAPTransacaoFinanceira = info.CAPTransacaoFinanceira.Trim
                     Dim cap As New Repositorio.CAP
 
-                    cap = gerCategoria.ConsultarCAP(info.CAPTransacaoFinanceira, 0, EnumStatus.APROVADO)
-                    If gerCategoria.ConsultarCAP(info.CAPTransacaoFinanceira, 0, EnumStatus.APROVADO).RowCount = 0 Then
+                    cap = gerCategoria.ConsultarCAP(info.CAPTransacaoFinanceira, 0, EnumStatus.Ambos)
+                    If gerCategoria.ConsultarCAP(info.CAPTransacaoFinanceira, 0, EnumStatus.Ambos).RowCount = 0 Then
                         resultado.Mensagem = $"O CAP de transação financeira informado {info.CAPTransacaoFinanceira} não está cadastrado no sistema, verifique"
                     ElseIf cap.AtInat_cger = 1 Then 'verifica se o cap é inativo
                         resultado.Mensagem = $"O CAP de transação financeira informado {info.CAPTransacaoFinanceira} está inativo no sistema, verifique"

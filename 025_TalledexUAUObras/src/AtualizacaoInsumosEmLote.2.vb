@@ -18,7 +18,7 @@ Partial Public Class AtualizacaoInsumosEmLote
                 Dim validadePermissao = gerPermissoes.UsuarioPossuiPermissao(
                     usuario,
                     "ALACORDOUF",
-                    EnumPermissaoUau.Gravacao)
+                    EnumPermissaoUau.Alteracao)
 
                 If Not validadePermissao.TemPermissao Then
                     resultadoExecucao.Mensagem = validadePermissao.MensValidacao.ToString()

@@ -655,7 +655,7 @@ Partial Public Class AtualizacaoInsumosEmLote
                     ' The result is cached as true or false per subgroup, misses included.
                     If Not CacheSubGrupo.TryGetValue(info_up, valido_sub) Then
                         Dim gerSubGrupo = New GerSubGrupoPat()
-                        Dim subgrupo = gerSubGrupo.ConsultarSubGrupoPatrimonio(GerSubGrupoPat.ConsultarPor.SubGrupoPatrimonio, info_up)
+                        Dim subgrupo = gerSubGrupo.ConsultarSubGrupoPatrimonio(GerSubGrupoPat.ConsultarPor.Codigo, info_up)
                         valido_sub = subgrupo.RowCount > 0
                         CacheSubGrupo(info_up) = valido_sub
                     End If

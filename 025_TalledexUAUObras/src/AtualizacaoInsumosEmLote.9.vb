@@ -23,7 +23,7 @@ Partial Public Class AtualizacaoInsumosEmLote
         Dim bsConsulta As New GerCategorias
         If Not CacheCAP.TryGetValue(chave, cap) Then
 
-            Dim poCAP As CAP = bsConsulta.ConsultarCAP(chave, 0, EnumStatus.Todos)
+            Dim poCAP As CAP = bsConsulta.ConsultarCAP(chave, 0, EnumStatus.Ambos)
 
             Dim Retorno As Integer
             Dim strCodigo As String = Nothing
@@ -87,7 +87,7 @@ Partial Public Class AtualizacaoInsumosEmLote
                 ' The comment is written and the attachment count refreshed only when some
                 ' change text was built.
                 If CStr(Trim(strComentario)) <> "" Then
-                    oAnexo.InserirComentario(GerAnexo.TipoComentario.Insumo, "Insumo " & oInsumo.Cod_ins, strComentario, Now, Sistema.UAUInfra.ContextoSeguranca.UsuarioUAU, 0, Nothing, GerAnexo.TipoSelecaoComentario.Individual, Nothing)
+                    oAnexo.InserirComentario(GerAnexo.TipoComentario.Interna, "Insumo " & oInsumo.Cod_ins, strComentario, Now, Sistema.UAUInfra.ContextoSeguranca.UsuarioUAU, 0, Nothing, GerAnexo.TipoSelecaoComentario.Usuario, Nothing)
                     obsInsumoGeral.AtualizaAnexosInsumoGeral(oInsumo.Cod_ins)
                 End If
                 oInsumo.MoveNext()

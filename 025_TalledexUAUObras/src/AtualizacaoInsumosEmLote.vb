@@ -60,7 +60,7 @@ Partial Public Class AtualizacaoInsumosEmLote
         Me._camposDosInsumos = RetornarColunasDosInsumos()
     End Sub
 
-    Private camposAlteradosTupla As New List(Of (checked As String, id As String, valor As String, atualizado_por As String))
+    Private camposAlteradosTupla As New List(Of (CodigoInsumo As String, CampoAlterado As String, ValorOriginal As String, ValorNovo As String))
 
     Private Function ConverterPlanilhaInsumoAcordoDataSet(usuario As String) As List(Of DTOAcordoCorporativoInsServUF)
         Dim listInsumos As New List(Of DTOAcordoCorporativoInsServUF)
@@ -367,13 +367,13 @@ Partial Public Class AtualizacaoInsumosEmLote
             ' The same codref, for example "Insumo A100", ties the comment to the attachment field
             ' updated below.
             Dim codref As String = String.Format("Insumo {0}", insumo.CodIns_aciuf)
-            sqlRtn.AppendLine(gerAnexo.GerarSqlInserirComentario(insumo.Usr_aciuf, MetodosDeAcesso.Programado, GerAnexo.TipoComentario.Automatico, codref, msgAnexo.ToString))
+            sqlRtn.AppendLine(gerAnexo.GerarSqlInserirComentario(insumo.Usr_aciuf, 0, GerAnexo.TipoComentario.Automatico, codref, msgAnexo.ToString))
 
             ' Campo principal do Anexo de validação
-            sqlRtn.AppendLine(gerAnexo.MontarOuExecutarSqlParaAtualizacaoDoCampoAnexo(GerAnexo.TipoAnexo.ObraInsumoGeral,
+            sqlRtn.AppendLine(gerAnexo.MontarOuExecutarSqlParaAtualizacaoDoCampoAnexo(GerAnexo.TipoAnexo.Comentario,
                                                                                       codref,
                                                                                       "",
-                                                                                      GerAnexo.TipoAtualizacaoAnexo.Atualizacao,
+                                                                                      GerAnexo.TipoAtualizacaoAnexo.Adiciona,
                                                                                       False))
 
             Return sqlRtn.ToString
@@ -394,7 +394,7 @@ Partial Public Class AtualizacaoInsumosEmLote
             Using ger As New GerPermissoes
                 ' Permission is checked before anything is read or saved. Without it, only the
                 ' message is set on the result.
-                Dim valid As Comp.Seguranca.ValidadePermissao = ger.UsuarioPossuiPermissao(usuario, "ALACORDOUF", EnumPermissaoUAU.AlterarCadastros)
+                Dim valid As Comp.Seguranca.ValidadePermissao = ger.UsuarioPossuiPermissao(usuario, "ALACORDOUF", EnumPermissaoUAU.Alteracao)
                 If Not valid.TemPermissao Then
                     resultado.Mensagem = valid.MensValidacao.ToString
                     Return resultado

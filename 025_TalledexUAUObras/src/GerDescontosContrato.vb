@@ -377,8 +377,8 @@ Public Class GerDescontosContrato
 
                 ' The comment and the attachment links share the key "MEDICAO:
                 ' company-contract-measurement" in upper case.
-                objMedi.InserirComentario(GerAnexo.TipoComentario.Ressalva, UCase("MEDICAO: " & empresa & "-" & contrato & "-" & medicao), "Medição atualizada devido a alteração de município de prestação de serviço do processo de pagamento.", Date.Now, usuarioLogado, empresa, Nothing, GerAnexo.TipoSelecaoComentario.Todos, Nothing)
-                objMedi.AtualizarVinculos(GerAnexo.TipoAnexo.Medicao, UCase("MEDICAO: " & empresa & "-" & contrato & "-" & medicao), empresa, True)
+                objMedi.InserirComentario(GerAnexo.TipoComentario.Interna, UCase("MEDICAO: " & empresa & "-" & contrato & "-" & medicao), "Medição atualizada devido a alteração de município de prestação de serviço do processo de pagamento.", Date.Now, usuarioLogado, empresa, Nothing, GerAnexo.TipoSelecaoComentario.Todos, Nothing)
+                objMedi.AtualizarVinculos(GerAnexo.TipoAnexo.Comentario, UCase("MEDICAO: " & empresa & "-" & contrato & "-" & medicao), empresa, True)
             End If
 
             Return retorno

@@ -60,7 +60,7 @@ Public Class ExportacaoVenda
         ' the extension, then writes the payment-slip XML when configuration allows. Validation
         ' problems return False with messages in Inconsistencias. Query and write errors are
         ' rethrown.
-        Dim gerven As New GerVenda
+        Dim gerven As New Gerenciadores.GerVenda
         Dim vendas As New List(Of Recordset)
 
         Try
@@ -250,7 +250,7 @@ Public Class ExportacaoVenda
         Dim vendas As New List(Of Venda)
         Dim tradutor As New Tradutora
         Dim objXml As New XmlDocument
-        Dim Gerven As New GerVenda
+        Dim Gerven As New Gerenciadores.GerVenda
 
         Try
 
@@ -920,7 +920,7 @@ Public Class ExportacaoVenda
                 Return mensagem
             End If
 
-            Dim gerven As New GerVenda
+            Dim gerven As New Gerenciadores.GerVenda
             Dim dicionarioVenda As New Dictionary(Of String, Recordset)
             Dim xnomeArquivo As String = CaminhoENomeDoArquivo.Substring(index + 1)
             Dim xdiretorio As String = CaminhoENomeDoArquivo.Substring(0, index)
@@ -970,7 +970,7 @@ Public Class ExportacaoVenda
             Dim xnomeArquivo As String = caminhoENomeDoArquivo.Substring(index + 1)
             Dim xdiretorio As String = caminhoENomeDoArquivo.Substring(0, index)
 
-            Dim gerven As New GerVenda
+            Dim gerven As New Gerenciadores.GerVenda
             Dim dicionarioPlanilhasModelo As New Dictionary(Of String, Recordset)
 
             dicionarioPlanilhasModelo = gerven.MontarPlanilhasModelo(listaModelos)

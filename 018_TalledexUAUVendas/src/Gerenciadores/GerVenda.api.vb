@@ -41,6 +41,16 @@ Namespace Gerenciadores
         Public Property ValorTotalCob_Ptc As Double
     End Class
 
+    ''' <summary>
+    ''' A holder of a sale (VendaClientes, or VendaRecClientes once received); Principal 1 when it is
+    ''' the sale's own client (Cliente_Ven).
+    ''' </summary>
+    Public Class TitularDaVenda
+        Inherits Talledex.UAU.Repositorio.VendaClientesInfo
+
+        Public Property Principal As Short
+    End Class
+
     Partial Public Class GerVenda
 
         ''' <summary>
@@ -156,6 +166,69 @@ Namespace Gerenciadores
             Dim pix As New Talledex.UAU.Repositorio.PixTransacaoCobParcelas
             pix.LoadFromSql(sql.ToString(), parametros)
             Return pix.GetToList(Of PixComVenda)()
+        End Function
+
+        ''' <summary>
+        ''' The holders (Tipo 0) of the sale, open or received, with Principal 1 for the sale's own client.
+        ''' </summary>
+        Public Function BuscarTitularesVenda(empresa As Short, obra As String, venda As Integer) As List(Of DTOs.DTOAssistenteVendaCliente)
+            Dim parametros As New ListDictionary
+            Dim sql As New StringBuilder
+
+            parametros.Add(Talledex.UAU.DAL.UAUADODBUtil.CriaADODBAParameter("@Empresa", SqlDbType.SmallInt), empresa)
+            parametros.Add(Talledex.UAU.DAL.UAUADODBUtil.CriaADODBAParameter("@Obra", SqlDbType.VarChar, 5), obra)
+            parametros.Add(Talledex.UAU.DAL.UAUADODBUtil.CriaADODBAParameter("@Venda", SqlDbType.Int), venda)
+
+            sql.AppendLine("SELECT DISTINCT VC.Empresa_cven, VC.Obra_CVen, VC.Num_CVen, VC.Cliente_CVen, VC.Tipo_Cven, VC.PorcTitular_Cven, VC.EmiteBoleto_CVen,")
+            sql.AppendLine("       CAST(CASE WHEN V.Cliente_Ven IS NULL THEN 0 ELSE 1 END AS SMALLINT) AS Principal")
+            sql.AppendLine("FROM (SELECT Empresa_cven, Obra_CVen, Num_CVen, Cliente_CVen, Tipo_Cven, PorcTitular_Cven, EmiteBoleto_CVen FROM VendaClientes")
+            sql.AppendLine("      UNION ALL")
+            sql.AppendLine("      SELECT Empresa_vrc, Obra_Vrc, Num_Vrc, Cliente_Vrc, Tipo_Vrc, PorcTitular_Vrc, EmiteBoleto_Vrc FROM VendaRecClientes) VC")
+            sql.AppendLine("LEFT JOIN (SELECT Empresa_ven, Obra_Ven, Num_Ven, Cliente_Ven FROM Vendas")
+            sql.AppendLine("           UNION ALL")
+            sql.AppendLine("           SELECT Empresa_vrec, Obra_VRec, Num_VRec, Cliente_VRec FROM VendasRecebidas) V")
+            sql.AppendLine("  ON V.Empresa_ven = VC.Empresa_cven AND V.Obra_Ven = VC.Obra_CVen AND V.Num_Ven = VC.Num_CVen AND V.Cliente_Ven = VC.Cliente_CVen")
+            sql.AppendLine("WHERE VC.Empresa_cven = @Empresa")
+            sql.AppendLine("  AND VC.Obra_CVen = @Obra")
+            sql.AppendLine("  AND VC.Num_CVen = @Venda")
+            sql.AppendLine("  AND VC.Tipo_Cven = 0")
+
+            Dim clientes As New Talledex.UAU.Repositorio.VendaClientes
+            clientes.LoadFromSql(sql.ToString(), parametros)
+            Return clientes.GetToList(Of TitularDaVenda)().Select(Function(t) New DTOs.DTOAssistenteVendaCliente With {
+                .CodigoCliente = t.Cliente_CVen,
+                .EmitirBoleto = CShort(If(t.EmiteBoleto_CVen, 1, 0)),
+                .PercentualDoTitular = t.PorcTitular_Cven,
+                .TipoDeCliente = t.Tipo_Cven,
+                .Principal = t.Principal}).ToList()
+        End Function
+
+        ''' <summary>
+        ''' The billing client among the holders: the only one; else the only one issuing slips; else the
+        ''' principal one if it issues slips; else the slip issuer with the largest share, the lowest code
+        ''' on a tie; the first holder when none issues slips; 0 without holders.
+        ''' </summary>
+        Public Function PreencherClienteCobranca(titulares As List(Of DTOs.DTOAssistenteVendaCliente)) As Integer
+            If titulares Is Nothing OrElse titulares.Count = 0 Then Return 0
+            If titulares.Count = 1 Then Return titulares(0).CodigoCliente
+
+            Dim emitentes = titulares.Where(Function(t) t.EmitirBoleto = 1).ToList()
+            If emitentes.Count = 1 Then Return emitentes(0).CodigoCliente
+
+            Dim indiceCobranca As Integer = 0
+            Dim maiorPorcentagem As Double = 0
+            For i As Integer = 0 To titulares.Count - 1
+                If titulares(i).EmitirBoleto = 1 Then
+                    If titulares(i).Principal = 1 Then Return titulares(i).CodigoCliente
+                    If titulares(i).PercentualDoTitular > maiorPorcentagem Then
+                        maiorPorcentagem = titulares(i).PercentualDoTitular
+                        indiceCobranca = i
+                    ElseIf titulares(i).PercentualDoTitular = maiorPorcentagem AndAlso titulares(i).CodigoCliente < titulares(indiceCobranca).CodigoCliente Then
+                        indiceCobranca = i
+                    End If
+                End If
+            Next
+            Return titulares(indiceCobranca).CodigoCliente
         End Function
 
         ''' <summary>

@@ -239,16 +239,16 @@ Public Class AcompContratosController
             objGerObr = Nothing
 
             Dim objGerContr As New GerContratos
-            dsAux.Tables.Add(RetornaDataTable(RecordsetToDataSet(objGerContr.ConsultarContratoComPessoas(GerContratos.EnumStatusContrato.Aprovado, GerContratos.EnumSituacaoContrato.Vigente, request.codigo_emp, request.cod_obr, request.cod_cont, request.usr_login)), "Contratos"))
+            dsAux.Tables.Add(RetornaDataTable(RecordsetToDataSet(objGerContr.ConsultarContratoComPessoas(Talledex.UAU.Comp.EnumStatusContrato.StaAprovado, Talledex.UAU.Comp.EnumSituacaoContrato.SitAndamento, request.codigo_emp, request.cod_obr, request.cod_cont, request.usr_login)), "Contratos"))
             Dim rs As UAUADODB.Recordset 'PARA NAO DAR ERRO DADO A EXISTENCIA DE PARAMETROS DOS METODOS E CLASSES EM VB6 OPTIONAL DO TIPO VAR OU VARIANT
-            rs = objGerContr.ConsultarItensComEstrutura(GerContratos.EnumStatusContrato.Aprovado, GerContratos.EnumSituacaoContrato.Vigente, request.codigo_emp, request.cod_obr, request.cod_cont, request.usr_login)
+            rs = objGerContr.ConsultarItensComEstrutura(Talledex.UAU.Comp.EnumStatusContrato.StaAprovado, Talledex.UAU.Comp.EnumSituacaoContrato.SitAndamento, request.codigo_emp, request.cod_obr, request.cod_cont, request.usr_login)
             dsAux.Tables.Add(RetornaDataTable(RecordsetToDataSet(rs), "Itens"))
             rs = Nothing
             objGerContr = Nothing
 
             If request.trazer_ac Then
                 Dim objGerAcomp As New GerAcompExecContrato
-                rs = objGerAcomp.ConsultarAcompComDescricoes(request.codigo_emp, request.cod_obr, request.cod_cont, request.usr_login, Talledex.UAU.Comp.EnumStatusContrato.Aprovado, Talledex.UAU.Comp.EnumSituacaoContrato.Vigente, Talledex.UAU.Comp.EnumStatusAcContrato.Ativo)
+                rs = objGerAcomp.ConsultarAcompComDescricoes(request.codigo_emp, request.cod_obr, request.cod_cont, request.usr_login, Talledex.UAU.Comp.EnumStatusContrato.StaAprovado, Talledex.UAU.Comp.EnumSituacaoContrato.SitAndamento, Talledex.UAU.Comp.EnumStatusAcContrato.StaAberto)
                 dsAux.Tables.Add(RetornaDataTable(RecordsetToDataSet(rs), "Acompanhamentos"))
                 rs = Nothing
             End If
@@ -287,7 +287,7 @@ Public Class AcompContratosController
 
             Dim objGerContr As New GerContratos
             Dim objContr As Talledex.UAU.Repositorio.Contratos = objGerContr.ConsultarContratoPorChave(request.empresa_aec, request.contrato_aec)
-            If objContr.Status_cont <> GerContratos.EnumStatusContrato.Aprovado Or objContr.Situacao_cont <> 0 Then
+            If objContr.Status_cont <> Talledex.UAU.Comp.EnumStatusContrato.StaAprovado Or objContr.Situacao_cont <> 0 Then
                 Return Ok(1)
             End If
 
@@ -303,7 +303,7 @@ Public Class AcompContratosController
                     End If
                 End If
 
-                If objAcomp.Status_aec = GerAcompExecContrato.EnumStatusAcContrato.Ativo And acAtivar Then
+                If objAcomp.Status_aec = Talledex.UAU.Comp.EnumStatusAcContrato.StaAberto And acAtivar Then
                     Return Ok(2)
                 End If
             End If
@@ -475,7 +475,7 @@ Public Class AcompContratosController
             'acompanhamento, não preciso ser penalizado por tê-lo aprovado.
             Dim usuarioAutenticado As String = AutenticadorHandler.UsuarioAutenticado
             Using oGerAcompExecContrato As New GerAcompExecContrato
-                validaPerm = objGerPerm.UsuarioPossuiPermissao(usuarioAutenticado, GerPermissoes.EnumModulosUAU.OBACCONT, IIf(request.acomp.Cod_aec > 0, Talledex.UAU.Comp.EnumPermissaoUAU.Alteracao, Talledex.UAU.Comp.EnumPermissaoUAU.Inclusao))
+                validaPerm = objGerPerm.UsuarioPossuiPermissao(usuarioAutenticado, "OBACCONT", IIf(request.acomp.Cod_aec > 0, Talledex.UAU.Comp.EnumPermissaoUAU.Alteracao, Talledex.UAU.Comp.EnumPermissaoUAU.Inclusao))
                 If Not validaPerm.TemPermissao Then
                     validadeAcomp.AcompValido = False
                     validadeAcomp.MensValidacao = validaPerm.MensValidacao
@@ -593,7 +593,7 @@ Public Class AcompContratosController
     <Route("PeriodoObra")>
     Public Function PeriodoObra(ByVal request As PeriodoObraRequest) As IHttpActionResult
         Try
-            Return Utilitarios.RetornaDataSetJson(PeriodoObraPorTipo(request.empresa, request.obra, Talledex.UAU.Comp.EnumTipoBuscaMeses.MesesComMedicoes))
+            Return Utilitarios.RetornaDataSetJson(PeriodoObraPorTipo(request.empresa, request.obra, Talledex.UAU.Comp.EnumTipoBuscaMeses.Abertos))
         Catch ex As Exception
             Return ResponseHandler.ServerError(ex)
         End Try
@@ -649,7 +649,7 @@ Public Class AcompContratosController
         Try
             Using objgerAcompExecContrato As New GerAcompExecContrato
                 sql = objgerAcompExecContrato.GerarSqlParaConsultarAcompanhamentoDeExecucaoDeContrato(request.empresa, request.cod_contratos,
-                                                                                             AcompExecContrato.Enumstatusacontrato.Ativo,
+                                                                                             Talledex.UAU.Comp.EnumStatusAcContrato.StaAberto,
                                                                                              request.data_inicio,
                                                                                              request.data_fim, "",
                                                                                              request.status_fvs, True, "")
@@ -704,7 +704,7 @@ Public Class AcompContratosController
             '    esteja aprovado, sou eu usuário quem o aprovou, ou seja, estou alterando MEU
             'acompanhamento, não preciso ser penalizado por tê-lo aprovado.
             Using oGerAcompExecContrato As New GerAcompExecContrato
-                validaPerm = objGerPerm.UsuarioPossuiPermissao(usuarioAutenticado, GerPermissoes.EnumModulosUAU.OBACCONT,
+                validaPerm = objGerPerm.UsuarioPossuiPermissao(usuarioAutenticado, "OBACCONT",
                                                                IIf(CType(acompanhamentos.ListaAcomp(0), Talledex.UAU.Comp.AcompContrato.Acompanhamento).Cod_aec > 0, Talledex.UAU.Comp.EnumPermissaoUAU.Alteracao, Talledex.UAU.Comp.EnumPermissaoUAU.Inclusao))
                 If Not validaPerm.TemPermissao Then
                     validadeAcomp.AcompValido = False

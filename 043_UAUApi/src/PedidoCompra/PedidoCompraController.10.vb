@@ -202,7 +202,7 @@ Partial Public Class PedidoCompraController
             Dim listaEmpresaObras = New ListaEmpresaObraPaginadaDTO
 
             For Each p In request.Pedidos
-                If Not usuariosIntegration.ListarEmpresasObrasPorUsuario(p.Empresa, p.Obra, Nothing, 1, 1, currentUser.ToUpper, True).Lista.Any(Function(e) e.Codigo = p.Empresa AndAlso e.Obra = p.Obra) Then
+                If Not usuariosIntegration.ListarEmpresasObrasPorUsuario(p.Empresa, p.Obra, Nothing, 1, 1, currentUser.ToUpper, True).Lista.Any(Function(e) e.codigoEmpresa = p.Empresa AndAlso e.codigoObra = p.Obra) Then
                     resultado = New Talledex.UAU.Comp.ResultadoExecucao()
                     resultado.Mensagem = $"Você não tem acesso à Empresa: {p.Empresa} e Obra: {p.Obra} para concluir a aprovação!"
                     resultado.Sucesso = False

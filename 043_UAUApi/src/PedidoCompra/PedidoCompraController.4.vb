@@ -132,7 +132,7 @@ Namespace PedidoCompra
                 Dim rst As DataSet
                 Dim cnsGerUnid As New GerUnidade
 
-                rst = cnsGerUnid.ConsultarUnidadePorInsumo(request.insumo).GetDataSet
+                rst = cnsGerUnid.ConsultarUnidadePorInsumo(request.insumo, False).GetDataSet
 
                 Return Utilitarios.RetornaDataSetJson(rst)
 

@@ -114,7 +114,7 @@ Partial Public Class ProcessoPagamentoController
 
                 Else
                     If request.ArquivoXML = "" Then
-                        resultadoExecucao = compGerNotaFiscalEntrada.BuscarArquivoDiretorioChave(TiposImportacao.NFEProduto, request.ChaveNFe, "")
+                        resultadoExecucao = compGerNotaFiscalEntrada.BuscarArquivoDiretorioChave(TiposImportacao.NFe, request.ChaveNFe, "")
                     End If
                 End If
 
@@ -141,7 +141,7 @@ Partial Public Class ProcessoPagamentoController
                     End If
                 End If
 
-                resultadoInserirListaItens = compGerAcompEntrega.InserirNFXML(xml, request.Empresa, request.Obra, request.Processo, usuarioLogado, request.ChaveNFe, TiposImportacao.NFEProduto, request.Parcela)
+                resultadoInserirListaItens = compGerAcompEntrega.InserirNFXML(xml, request.Empresa, request.Obra, request.Processo, usuarioLogado, request.ChaveNFe, TiposImportacao.NFe, request.Parcela)
 
                 If resultadoInserirListaItens.Sucesso Then
                     Return Ok(MontaStringRetornoNota(0, request.Empresa, request.Obra, 0, request.ChaveNFe, "NF", "Estadual"))
@@ -404,9 +404,9 @@ Partial Public Class ProcessoPagamentoController
             dtoProcesso = integration.ConsultarProcessos(request.login_usuario, request.limit, request.where_clausule, request.empresa, request.obra, request.inicial, request.final, request.banco, request.conta, listaDeBancos, request.status, request.requestMobile, request.numero_processo)
 
             For Each dto In dtoProcesso
-                If gerAprovacao.PossuiEstruturaDeAprovacao(request.empresa, request.obra, EnTipoAprovacaoDepto.PagamentoFornecedor, dto.ValorParc_Proc) Then
-                    dadosAprovacao.TipoDoProcesso = EnTipoAprovacaoDepto.ProcessoEmissaoPagamento
-                    dadosAprovacao.EstruturaAprovacao = EnTipoAprovacaoDepto.PagamentoFornecedor
+                If gerAprovacao.PossuiEstruturaDeAprovacao(request.empresa, request.obra, EnTipoAprovacaoDepto.EmissaoPagamentos, dto.ValorParc_Proc) Then
+                    dadosAprovacao.TipoDoProcesso = EnTipoAprovacao.EmissaoPagamentos
+                    dadosAprovacao.EstruturaAprovacao = EnTipoAprovacaoDepto.EmissaoPagamentos
                     dadosAprovacao.Acao = EnAcao.Aprovacao
                     dadosAprovacao.NumeroProcesso = dto.Num_Proc
                     dadosAprovacao.NumeroParcela = dto.NumParc_Proc
