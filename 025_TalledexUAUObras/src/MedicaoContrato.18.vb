@@ -351,9 +351,9 @@ Partial Public Class MedicaoContrato
 
             ' ------------------------------------------------------------------------------------
             Using gerPermissao As New GerPermissoes
-                ' Permission is checked for the current UAU user on OBMEDCONT, Acessar, scoped
+                ' Permission is checked for the current UAU user on OBMEDCONT at the Consulta level (access to the program), scoped
                 ' by empresa and obra.
-                pms = gerPermissao.UsuarioPossuiPermissao(UAUInfra.ContextoSeguranca.UsuarioUAU, empresa, obra, "OBMEDCONT", EnumPermissaoUAU.Acessar)
+                pms = gerPermissao.UsuarioPossuiPermissao(UAUInfra.ContextoSeguranca.UsuarioUAU, empresa, obra, "OBMEDCONT", EnumPermissaoUAU.Consulta)
                 If Not pms.TemPermissao Then
                     _resultado.Mensagem = pms.MensValidacao
                     Return _resultado

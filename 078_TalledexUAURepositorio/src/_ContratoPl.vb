@@ -216,6 +216,8 @@ Public MustInherit Class _ContratoPl
         Public Const Contrato_ContPl As String = "Contrato_ContPl"
         Public Const ValorVinc_ContPl As String = "ValorVinc_ContPl"
         Public Const ValorAprov_ContPl As String = "ValorAprov_ContPl"
+        ' Computed by GerContratos.ConsultarVinculosContratoComPL: ValorVinc_ContPl - ValorAprov_ContPl.
+        Public Const Saldo_ContPL As String = "Saldo_ContPL"
     End Class
 #End Region
 

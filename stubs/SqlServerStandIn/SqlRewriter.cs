@@ -174,7 +174,20 @@ namespace SqlServerStandIn
             {
                 // A date written as text ('12/31/2024', after SET DATEFORMAT dmy '31/12/2024') is kept as this stand-in stores dates.
                 var m = tokens[i].Kind == TokenKind.String ? System.Text.RegularExpressions.Regex.Match(tokens[i].Text, @"^(\d{1,2})/(\d{1,2})/(\d{4})(?: (\d{1,2}):(\d\d)(?::(\d\d))?)?$") : null;
-                if (m == null || !m.Success) continue;
+                if (m != null && !m.Success)
+                {
+                    // An ISO date ('2024-12-31', '2024-12-31 08:30:00') is kept in the same stored form, so it compares with dates given as parameters.
+                    var iso = System.Text.RegularExpressions.Regex.Match(tokens[i].Text, @"^(\d{4})-(\d{2})-(\d{2})(?:[ T](\d{1,2}):(\d\d)(?::(\d\d)(?:\.(\d{1,3}))?)?)?$");
+                    DateTime d;
+                    if (iso.Success && DateTime.TryParseExact(iso.Groups[1].Value + iso.Groups[2].Value + iso.Groups[3].Value, "yyyyMMdd", System.Globalization.CultureInfo.InvariantCulture, System.Globalization.DateTimeStyles.None, out d))
+                    {
+                        if (iso.Groups[4].Success) d = d.AddHours(int.Parse(iso.Groups[4].Value)).AddMinutes(int.Parse(iso.Groups[5].Value)).AddSeconds(iso.Groups[6].Success ? int.Parse(iso.Groups[6].Value) : 0)
+                            .AddMilliseconds(iso.Groups[7].Success ? int.Parse(iso.Groups[7].Value.PadRight(3, '0')) : 0);
+                        tokens[i] = new SqlToken(TokenKind.String, SqlValues.FormatDate(d));
+                    }
+                    continue;
+                }
+                if (m == null) continue;
                 int a = int.Parse(m.Groups[1].Value), b = int.Parse(m.Groups[2].Value), y = int.Parse(m.Groups[3].Value);
                 int month = dayFirst ? b : a, day = dayFirst ? a : b;
                 if (month < 1 || month > 12 || day < 1 || day > DateTime.DaysInMonth(y, month)) continue;

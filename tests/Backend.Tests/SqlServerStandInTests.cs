@@ -233,6 +233,13 @@ namespace Backend.Tests
                 }
                 Assert.Equal(1, Convert.ToInt32(Scalar(c, "SET DATEFORMAT mdy; SELECT COUNT(*) FROM Datas WHERE Dia = '03/01/2024'")));
                 Assert.Equal(1, Convert.ToInt32(Scalar(c, "SET DATEFORMAT dmy; SELECT COUNT(*) FROM Datas WHERE Dia >= '01/03/2024' AND Dia < '02/03/2024'")));
+                // An ISO date written as text compares with a date parameter as the same instant.
+                NonQuery(c, "INSERT INTO Datas VALUES (2, '2024-03-02')");
+                using (var cmd = new SqlCommand("SELECT COUNT(*) FROM Datas WHERE Dia < @limite", c))
+                {
+                    cmd.Parameters.AddWithValue("@limite", new DateTime(2024, 3, 2));
+                    Assert.Equal(1, Convert.ToInt32(cmd.ExecuteScalar()));
+                }
             }
         }
 

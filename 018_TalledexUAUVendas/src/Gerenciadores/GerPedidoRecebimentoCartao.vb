@@ -591,7 +591,7 @@ Public Class GerPedidoRecebimentoCartao
                 .Antecipacao = pedidosRec.Antecipacao_pr
                 .ReceberResiduo = False
                 ' Any origin other than Venda is posted as a proposal receipt.
-                .OrigemRecebimento = IIf(pedidosRec.Origem_pr = Enumeradores.EnumeradoresVenda.OrigemPedido.Venda, Enumeradores.EnumeradoresVenda.OrigemRecebimento.Venda, Enumeradores.EnumeradoresVenda.OrigemRecebimento.Proposta)
+                .OrigemRecebimento = IIf(pedidosRec.Origem_pr = Enumeradores.EnumeradoresVenda.OrigemRecebimento.Venda, Enumeradores.EnumeradoresVenda.OrigemRecebimento.Venda, Enumeradores.EnumeradoresVenda.OrigemRecebimento.Proposta)
                 .NumeroPedido = numPedido
                 .VincularNovaParcelaNoPedido = vincularNoPedido
 
@@ -851,7 +851,7 @@ Public Class GerPedidoRecebimentoCartao
             clausula = " AND ("
             For Each item In dtoPedido.Parcelas
                 ' Sales and proposals use different column names for the installment key.
-                If dtoPedido.OrigemPedido = Enumeradores.EnumeradoresVenda.OrigemPedido.Venda Then
+                If dtoPedido.OrigemPedido = Enumeradores.EnumeradoresVenda.OrigemRecebimento.Venda Then
                     clausula &= " (NumParc_prc = " & item.NumeroDaParcela & " AND NumParcGer_prc = " & item.NumeroDaParcelaGeral & " AND  Tipo_prc = '" & Replace(item.TipoDaParcela, "'", "''") & "') OR"
                 Else
                     clausula &= " (NumParc_ppar = " & item.NumeroDaParcela & " AND NumParcGer_ppar = " & item.NumeroDaParcelaGeral & " AND Tipo_pPar = '" & Replace(item.TipoDaParcela, "'", "''") & "') OR"
@@ -864,7 +864,7 @@ Public Class GerPedidoRecebimentoCartao
             clausula = clausula.Remove(clausula.Length - 3)
             clausula &= ")"
 
-            If dtoPedido.OrigemPedido = Enumeradores.EnumeradoresVenda.OrigemPedido.Venda Then
+            If dtoPedido.OrigemPedido = Enumeradores.EnumeradoresVenda.OrigemRecebimento.Venda Then
                 dtResultado = gerVenda.RetornarParcelasReajustadasVenda(dtoPedido.Empresa, dtoPedido.Obra, numVenda, False, False, False, True, dtVenReaj, dtVenReaj, False, clausula, False, Date.MinValue, False, String.Empty, False, "ContasReceber.ComoParc_Prc, ContasReceber.DtJurParc_Prc, ContasReceber.Data_Prc")
             Else
                 dtResultado = gerVenda.RetornarParcelasReajustadasProposta(dtoPedido.Empresa, dtoPedido.Obra, numVenda, clausula, dtVenReaj, dtVenReaj, False)
@@ -876,7 +876,7 @@ Public Class GerPedidoRecebimentoCartao
                     If linha("NumParc_Prc") = item.NumeroDaParcela AndAlso linha("NumParcGer_Prc") = item.NumeroDaParcelaGeral AndAlso linha("Tipo_Prc") = item.TipoDaParcela Then
                         item.ValorReajustado = linha("ValorReaj")
                         item.DataVencimento = linha("Data_Prc")
-                        If dtoPedido.OrigemPedido = Enumeradores.EnumeradoresVenda.OrigemPedido.Venda Then
+                        If dtoPedido.OrigemPedido = Enumeradores.EnumeradoresVenda.OrigemRecebimento.Venda Then
                             ' DesconsiderarNoDescQuitacao is read only for sales. Proposal
                             ' installments keep their current value.
                             item.DesconsiderarNoDescQuitacao = linha("DesconsiderarNoDescQuitacao_par")
