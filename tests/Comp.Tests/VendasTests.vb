@@ -1,5 +1,5 @@
-' The receivables of a client (043 Recebiveis): the sales of a CPF that are not cancelled and still have
-' instalments to receive, through 018's GerVenda on the stand-in.
+' Jobs on a sale's clients, on the stand-in: the receivables of a client (043 Recebiveis, 018's GerVenda)
+' and the titulars of the client's statement (043 ExtratoDoCliente, 004's GerVenda).
 <Collection("Banco")>
 Public Class VendasTests
     Private ReadOnly _banco As BancoFixture
@@ -23,5 +23,21 @@ Public Class VendasTests
         Dim gerenciador As New Talledex.UAU.Vendas.Gerenciadores.GerVenda
         Assert.Equal({1}, gerenciador.ConsultarVendasEmAberto("11122233344", False).Select(Function(v) v.Num_Ven))
         Assert.Equal({1, 4}, gerenciador.ConsultarVendasEmAberto("11122233344", True).Select(Function(v) v.Num_Ven))
+    End Sub
+
+    <Fact>
+    Public Sub ClientesDoExtratoVemDaVendaOuDaVendaQuitada()
+        _banco.Executar("INSERT INTO Pessoas (Cod_pes, Cpf_pes, Nome_pes, Tipo_pes) VALUES (81, '12345678901', 'Ana', 0)")
+        _banco.Executar("INSERT INTO Pessoas (Cod_pes, Cpf_pes, Nome_pes, Tipo_pes) VALUES (82, '12345678000199', 'Obras Beta', 1)")
+        ' Sale 1 is still open (VendaClientes); sale 2 was paid off and its clients moved to VendaRecClientes.
+        _banco.Executar("INSERT INTO VendaClientes (Empresa_cven, Obra_CVen, Num_CVen, Cliente_CVen, Tipo_Cven) VALUES (8, 'OB8', 1, 82, 1)")
+        _banco.Executar("INSERT INTO VendaClientes (Empresa_cven, Obra_CVen, Num_CVen, Cliente_CVen, Tipo_Cven) VALUES (8, 'OB8', 1, 81, 0)")
+        _banco.Executar("INSERT INTO VendaRecClientes (Empresa_vrc, Obra_Vrc, Num_Vrc, Cliente_Vrc, Tipo_Vrc) VALUES (8, 'OB8', 2, 82, 0)")
+
+        Dim gerenciador As New Talledex.UAU.Comp.GerVenda
+        Dim aberta = Talledex.UAU.Comp.MetodosGerais.RetornaDataTable(gerenciador.CarregarClientesComNomeDasVendas("8-OB8/1"))
+        Assert.Equal({"Ana", "Obras Beta"}, aberta.Rows.Cast(Of DataRow)().Select(Function(r) CStr(r("Cliente"))))
+        Dim quitada = Talledex.UAU.Comp.MetodosGerais.RetornaDataTable(gerenciador.CarregarClientesComNomeDasVendas("8-OB8/2"))
+        Assert.Equal("12345678000199", CStr(quitada.Rows.Cast(Of DataRow)().Single()("CpfCnpjCliente_CVen")))
     End Sub
 End Class
