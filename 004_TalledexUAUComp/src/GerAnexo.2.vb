@@ -538,7 +538,7 @@ Partial Public Class GerAnexo
                 'ARQUIVOS DO IDENTIFICADOR
                 Dim objArquivoVinculado = ConsultarArquivoPorIdentificador(identificador, empresaAtual)
                 'CARREGAMOS OS ARQUIVOS ENCONTRADOS DO IDENTIFICADOR
-                oleDBAdapterArquivo.Fill(datasetArquivo, objArquivoVinculado.DefaultView, "ArquivoVinculado")
+                Global.Talledex.UAU.DAL.UAUADODBUtil.PreencherComRecordset(datasetArquivo, objArquivoVinculado.DefaultView, "ArquivoVinculado")
                 'TABELA QUE CONTÉM OS ARQUIVOS DO IDENTIFICADOR (ANEXO)
                 Dim tabelaArquivos = datasetArquivo.Tables(0)
 

@@ -593,7 +593,7 @@ Partial Public Class GerAnexo
                 ' A single backslash is prepended to nomesArquivos before the path lookup.
                 appArquivoVinculado = ConsultarArquivoVinculadoPorIdentificadorECaminho(identificador, "\" & nomesArquivos, origem)
             End If
-            dat.Fill(ds, appArquivoVinculado.DefaultView, "ArquivoVinculado")
+            Global.Talledex.UAU.DAL.UAUADODBUtil.PreencherComRecordset(ds, appArquivoVinculado.DefaultView, "ArquivoVinculado")
 
             ' encontrados is set to 0 only here. A blank identifier leaves it unchanged.
             If ds.Tables.Count = 0 OrElse ds.Tables(0).Rows.Count = 0 Then

@@ -1337,7 +1337,7 @@ Public Class GerConsultaGeral
             Dim DtAdapter As New Data.OleDb.OleDbDataAdapter
             Dim DtSet As New DataSet
             'Preenche dataset 
-            DtAdapter.Fill(DtSet, rsDados, strNomeTabela)
+            Global.Talledex.UAU.DAL.UAUADODBUtil.PreencherComRecordset(DtSet, rsDados, strNomeTabela)
 
             Return DtSet
         Catch ex As Exception

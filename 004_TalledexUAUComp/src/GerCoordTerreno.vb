@@ -89,7 +89,7 @@ Public Class GerCoordTerreno
             Dim daListaCoordendas As New OleDb.OleDbDataAdapter
             Dim balancoPreExiste As Boolean = False
 
-            daListaCoordendas.Fill(dtsListaCoordenadas, ConsultarCoordenadas(CodigoTerreno).DefaultView, "CoordenadasTerreno")
+            Global.Talledex.UAU.DAL.UAUADODBUtil.PreencherComRecordset(dtsListaCoordenadas, ConsultarCoordenadas(CodigoTerreno).DefaultView, "CoordenadasTerreno")
             ' A new DataSet holds only the table just filled, so index 0 is that table.
             dtListaCoordenadas = dtsListaCoordenadas.Tables(0)
 

@@ -614,7 +614,7 @@ Public Class GerDashBoard
             rst = sql.LoadSqlRecordset(query)
             da = New OleDb.OleDbDataAdapter
             ds = New DataSet
-            da.Fill(ds, rst, "dashboard")
+            Global.Talledex.UAU.DAL.UAUADODBUtil.PreencherComRecordset(ds, rst, "dashboard")
             Return ds
         Catch ex As Exception
             Throw

@@ -561,7 +561,7 @@ Public Function DesfazerVinculoTipoCombustivelCombEquipamentoAtravesCodigoEquipa
 
       ' This OleDbDataAdapter.Fill overload copies the ADO recordset behind DefaultView into a
       ' DataTable, which is then read row by row.
-      dtAdapter.Fill(dataSet, objCombEquipamento.DefaultView, "CombEquipamento")
+      Global.Talledex.UAU.DAL.UAUADODBUtil.PreencherComRecordset(dataSet, objCombEquipamento.DefaultView, "CombEquipamento")
 
       For Each row As DataRow In dataSet.Tables.Item(0).Rows
         codigoTipoCombustivel = row("CodTComb_Cequ")
@@ -600,7 +600,7 @@ Public Sub VincularOuDesvincularTipoCombustivelAoEquipamento(ByVal codigoEquipam
     Dim listaInfoCombEquipamentoAInserir As New List(Of CombEquipamentoInfo)
     Dim listaInfoCombEquipamentoAExcluir As New List(Of CombEquipamentoInfo)
 
-    dtAdapter.Fill(dataSet, Me.ConsultarCombEquipamentoPorCodigoEquipamento(codigoEquipamento).DefaultView, "CombEquipamento")
+    Global.Talledex.UAU.DAL.UAUADODBUtil.PreencherComRecordset(dataSet, Me.ConsultarCombEquipamentoPorCodigoEquipamento(codigoEquipamento).DefaultView, "CombEquipamento")
 
     ' This is the precondition point where listaInfoTipoCombustivel must not be Nothing. When
     ' both the stored links and the requested list are empty, there is nothing to sync.

@@ -75,7 +75,7 @@ Public Class GerInfoUAU
             Dim da As New OleDb.OleDbDataAdapter
             ' OleDbDataAdapter.Fill accepts an ADO recordset, here the loaded blocked rows.
             ' They are read once and reused for every address.
-            da.Fill(dt, EmailsBloqueados.DefaultView)
+            Global.Talledex.UAU.DAL.UAUADODBUtil.PreencherComRecordset(dt, EmailsBloqueados.DefaultView)
             linhaAtual = 2
             For Each layout As DataRow In dt.Rows
                 linhaAtual = 3
@@ -247,7 +247,7 @@ Public Class GerInfoUAU
             Dim da As New System.Data.OleDb.OleDbDataAdapter
 
             rsRetorno = ConsultarAgendamentos()
-            da.Fill(dt, rsRetorno)
+            Global.Talledex.UAU.DAL.UAUADODBUtil.PreencherComRecordset(dt, rsRetorno)
 
             ' This adds and fills DataProxExec on the loaded rows.
             CalcularDataProximaExecucao(dt)
@@ -473,7 +473,7 @@ Public Class GerInfoUAU
             End While
 
             RecordSetConsulta = GerConsulta.ExecutarConsulta(ClausulaSQL, arrParametros)
-            DataAdapter.Fill(RecordSetResultado, RecordSetConsulta, "DadosRetornados")
+            Global.Talledex.UAU.DAL.UAUADODBUtil.PreencherComRecordset(RecordSetResultado, RecordSetConsulta, "DadosRetornados")
 
             If RecordSetResultado.Tables(0).Rows.Count > 0 Then
                 For Each dr As DataRow In RecordSetResultado.Tables(0).Rows

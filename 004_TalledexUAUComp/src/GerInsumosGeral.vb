@@ -616,7 +616,7 @@ Public Class GerInsumosGeral
             Dim mCodInsumos As String = String.Empty
             If ItensManutencao.RowCount > 0 Then
                 Dim rsItensManut As UAUADODB.Recordset = ItensManutencao.DefaultView.Clone(UAUADODB.LockTypeEnum.adLockUnspecified)
-                mAdapter.Fill(mDataSet, rsItensManut, "ItensManut")
+                Global.Talledex.UAU.DAL.UAUADODBUtil.PreencherComRecordset(mDataSet, rsItensManut, "ItensManut")
                 mTabela = mDataSet.Tables.Item(0)
 
                 For Each mLinha As DataRow In mTabela.Rows

@@ -29,7 +29,7 @@ Partial Public Class GerManutencaoPat
             If RepItensManut Is Nothing OrElse RepItensManut.DefaultView.RecordCount = 0 Then Return Nothing
 
             ' Filling from a clone leaves the repository's own cursor where it was.
-            da.Fill(ds, RepItensManut.DefaultView.Clone(LockTypeEnum.adLockUnspecified), "ItensManut")
+            Global.Talledex.UAU.DAL.UAUADODBUtil.PreencherComRecordset(ds, RepItensManut.DefaultView.Clone(LockTypeEnum.adLockUnspecified), "ItensManut")
 
             For Each registro In ds.Tables(0).Rows
 
@@ -112,7 +112,7 @@ Partial Public Class GerManutencaoPat
 
             If RepItensManut Is Nothing OrElse RepItensManut.DefaultView.RecordCount = 0 Then Return Nothing
 
-            da.Fill(ds, RepItensManut.DefaultView.Clone(LockTypeEnum.adLockUnspecified), "ItensManut")
+            Global.Talledex.UAU.DAL.UAUADODBUtil.PreencherComRecordset(ds, RepItensManut.DefaultView.Clone(LockTypeEnum.adLockUnspecified), "ItensManut")
 
             For Each registro In ds.Tables(0).Rows
 
@@ -335,7 +335,7 @@ Partial Public Class GerManutencaoPat
                 If DescAcrManuten IsNot Nothing AndAlso DescAcrManuten.DefaultView.RecordCount > 0 Then
 
 
-                    da.Fill(ds, DescAcrManuten.DefaultView, "DescAcrManutencao")
+                    Global.Talledex.UAU.DAL.UAUADODBUtil.PreencherComRecordset(ds, DescAcrManuten.DefaultView, "DescAcrManutencao")
 
                     Dim Registro As DataRow
 
@@ -386,7 +386,7 @@ Partial Public Class GerManutencaoPat
             resultadoConsistencia.Sucesso = True
             If RepItensManut Is Nothing OrElse RepItensManut.DefaultView.RecordCount = 0 Then Return resultadoConsistencia
 
-            da.Fill(ds, RepItensManut.DefaultView.Clone(LockTypeEnum.adLockUnspecified), "ItensManut")
+            Global.Talledex.UAU.DAL.UAUADODBUtil.PreencherComRecordset(ds, RepItensManut.DefaultView.Clone(LockTypeEnum.adLockUnspecified), "ItensManut")
 
             For Each registro In ds.Tables("ItensManut").Rows
 

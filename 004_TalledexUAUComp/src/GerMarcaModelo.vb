@@ -46,7 +46,7 @@ Public Class GerMarcaModelo
                 ' overload that accepts an ADO Recordset. This lets the rows be read as DataRows.
                 rs = repPatrimonio.DefaultView
 
-                da.Fill(ds, rs, "Patrimonio")
+                Global.Talledex.UAU.DAL.UAUADODBUtil.PreencherComRecordset(ds, rs, "Patrimonio")
                 dt = ds.Tables(0)
 
                 For Each dr As DataRow In dt.Rows
@@ -107,7 +107,7 @@ Public Class GerMarcaModelo
             If repMarcaModelo.RowCount > 0 Then
 
                 ' Same recordset-to-DataTable copy as in the asset check.
-                da.Fill(ds, repMarcaModelo.DefaultView, "MarcaModelo")
+                Global.Talledex.UAU.DAL.UAUADODBUtil.PreencherComRecordset(ds, repMarcaModelo.DefaultView, "MarcaModelo")
                 dt = ds.Tables(0)
 
                 For Each dr As DataRow In dt.Rows
@@ -179,7 +179,7 @@ Public Class GerMarcaModelo
 
             repPen = objGerPendencia.ConsultarPendenciaPorNumeroDocumento(numeroDocumento)
             If repPen.RowCount > 0 Then
-                da.Fill(ds, repPen.DefaultView, "Pendencia")
+                Global.Talledex.UAU.DAL.UAUADODBUtil.PreencherComRecordset(ds, repPen.DefaultView, "Pendencia")
                 ' Only rows whose NumDoc_pen equals the given document number are counted.
                 Dim pendencias = ds.Tables(0).Select(String.Format("NumDoc_pen = '{0}'", numeroDocumento))
                 For Each pendencia In pendencias
@@ -194,7 +194,7 @@ Public Class GerMarcaModelo
 
             repCom = objGerAnexo.ConsultarComentarioPorNumeroDocumento(numeroDocumento)
             If repCom.RowCount > 0 Then
-                da.Fill(ds, repCom.DefaultView, "Comentario")
+                Global.Talledex.UAU.DAL.UAUADODBUtil.PreencherComRecordset(ds, repCom.DefaultView, "Comentario")
                 ' Same rule as for pendencies, applied to NumDoc_Com.
                 Dim Comentarios = ds.Tables(1).Select(String.Format("NumDoc_Com = '{0}'", numeroDocumento))
                 For Each Comentario In Comentarios

@@ -1130,7 +1130,7 @@ Partial Public Class GerPersonalizacoes
             End While
 
             'verificar personalizações duplicadas
-            dataAdapter.Fill(dtPersonalizacoes, rsPersonalizacao)
+            Global.Talledex.UAU.DAL.UAUADODBUtil.PreencherComRecordset(dtPersonalizacoes, rsPersonalizacao)
 
             ' This groups the imported rows by personalization number. Each group counts only rows
             ' whose number is not 0. Example: numbers 5, 5, 0 and 0 give a count of 2 for 5, which

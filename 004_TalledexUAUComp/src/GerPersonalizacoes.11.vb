@@ -231,7 +231,7 @@ Partial Public Class GerPersonalizacoes
                 If MensagemError(PercentError) = "" Then
 
                     'Verifica a soma dos percentuais das personalizações
-                    oDataAdapater.Fill(tbProprietario, rsImpProprietario)
+                    Global.Talledex.UAU.DAL.UAUADODBUtil.PreencherComRecordset(tbProprietario, rsImpProprietario)
                     Dim rows As Object = From row In tbProprietario.AsEnumerable()
                                          Group row By grupoPerson = New With {Key .NumPerson = row.Field(Of Integer)("NumPer_unp")} Into Group
                                          Select Personalizacao = grupoPerson, SomaPorcentagem = Group.Sum(Function(x) x.Field(Of Decimal)("PorcImovel_unp"))

@@ -231,7 +231,7 @@ Partial Public Class GerPersonalizacoes
                 ' groups and add nothing.
                 If strMsgErro(7) = "" Then
 
-                    objOleDataAdapter.Fill(objDataTable, rsImpDepositario)
+                    Global.Talledex.UAU.DAL.UAUADODBUtil.PreencherComRecordset(objDataTable, rsImpDepositario)
 
 
                     ' Sums the percentages per unit and owner. The sum must be exactly 100: 60 +

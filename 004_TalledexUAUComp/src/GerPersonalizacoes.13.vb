@@ -381,7 +381,7 @@ Partial Public Class GerPersonalizacoes
                 End While
                 ' The table is filled after all rewrites, so the duplicate check works on
                 ' normalized years.
-                DtAdapter.Fill(DttData, rsContaTributos)
+                Global.Talledex.UAU.DAL.UAUADODBUtil.PreencherComRecordset(DttData, rsContaTributos)
 
 
                 ' Runs after the loop, so it sees the rewritten AnoExercicio values. This means

@@ -150,7 +150,7 @@ Partial Public Class GerPessoas
 
                 ' This Fill overload reads an ADO recordset, so DefaultView is loaded into a
                 ' DataTable named "Pessoas".
-                dadapter.Fill(dtsTemporario, .DefaultView, "Pessoas")
+                Global.Talledex.UAU.DAL.UAUADODBUtil.PreencherComRecordset(dtsTemporario, .DefaultView, "Pessoas")
             End With
 
             ' A DataTable can belong to only one DataSet, so the table is copied out of the
@@ -167,7 +167,7 @@ Partial Public Class GerPessoas
                 ' A fresh set is used so the PesTel table is filled on its own and not merged into
                 ' the table already read.
                 dtsTemporario = New DataSet
-                dadapter.Fill(dtsTemporario, .DefaultView, "PesTel")
+                Global.Talledex.UAU.DAL.UAUADODBUtil.PreencherComRecordset(dtsTemporario, .DefaultView, "PesTel")
             End With
 
             ' Devolve os dados dos telefones

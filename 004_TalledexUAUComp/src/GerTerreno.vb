@@ -353,7 +353,7 @@ Imports Talledex.UAU.DAL
             repTerreno = New Terreno
             dsTerrenos = New DataSet
             oleDbDataAdapterSelectAdaptador = New OleDb.OleDbDataAdapter
-            oleDbDataAdapterSelectAdaptador.Fill(dsTerrenos, Me.ConsultarTerrenoDesmembrado(CodigoTerrenoOrigem).DefaultView, "Terreno")
+            Global.Talledex.UAU.DAL.UAUADODBUtil.PreencherComRecordset(dsTerrenos, Me.ConsultarTerrenoDesmembrado(CodigoTerrenoOrigem).DefaultView, "Terreno")
             dtTerrenos = dsTerrenos.Tables(0)
             If dtTerrenos.Rows.Count > 0 Then
                 infoTerreno = New TerrenoInfo
@@ -1830,7 +1830,7 @@ Imports Talledex.UAU.DAL
             gerConversaoUnid = New GerConversaoUnid
 
 
-            oleDbDataAdapterSelectAdaptador.Fill(dsTerrenos, Me.ConsultarTerrenoDesmembrado(terrenoInfo.Codigo_Terr).DefaultView, "Terreno")
+            Global.Talledex.UAU.DAL.UAUADODBUtil.PreencherComRecordset(dsTerrenos, Me.ConsultarTerrenoDesmembrado(terrenoInfo.Codigo_Terr).DefaultView, "Terreno")
             dtTerrenos = dsTerrenos.Tables(0)
             If dtTerrenos.Rows.Count > 0 Then
                 ' Every existing child of this plot must carry an area unit. The first child

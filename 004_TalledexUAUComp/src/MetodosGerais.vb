@@ -88,7 +88,7 @@ Public Class MetodosGerais
         Dim da As OleDbDataAdapter = New OleDbDataAdapter()
         Dim dt As DataTable = New DataTable()
 
-        PreencherComRecordset(dt, rsDados)
+        Global.Talledex.UAU.DAL.UAUADODBUtil.PreencherComRecordset(dt, rsDados)
 
         Return dt
     End Function
@@ -103,7 +103,7 @@ Public Class MetodosGerais
         Dim da As OleDbDataAdapter = New OleDbDataAdapter()
         Dim dt As DataTable = New DataTable(strNomeTabela)
 
-        PreencherComRecordset(dt, rsDados)
+        Global.Talledex.UAU.DAL.UAUADODBUtil.PreencherComRecordset(dt, rsDados)
 
         Return dt
     End Function
@@ -116,7 +116,7 @@ Public Class MetodosGerais
     Public Shared Sub RetornaFillDataTable(ByVal rsDados As UAUADODB.Recordset, ByRef table As DataTable)
         Dim da As OleDbDataAdapter = New OleDbDataAdapter()
 
-        PreencherComRecordset(table, rsDados)
+        Global.Talledex.UAU.DAL.UAUADODBUtil.PreencherComRecordset(table, rsDados)
     End Sub
 
     ''' <summary>
@@ -659,7 +659,7 @@ Public Class MetodosGerais
         Dim ds As DataSet = New DataSet
 
         ' The table is always named "MyTable".
-        PreencherComRecordset(If(ds.Tables("MyTable"), ds.Tables.Add("MyTable")), adorsDados)
+        Global.Talledex.UAU.DAL.UAUADODBUtil.PreencherComRecordset(ds, adorsDados, "MyTable")
 
         Return ds
     End Function
@@ -705,7 +705,7 @@ Public Class MetodosGerais
         Dim da As OleDbDataAdapter = New OleDbDataAdapter()
         Dim ds As DataSet = New DataSet
 
-        PreencherComRecordset(If(ds.Tables(strNomeTabela), ds.Tables.Add(strNomeTabela)), rsDados)
+        Global.Talledex.UAU.DAL.UAUADODBUtil.PreencherComRecordset(ds, rsDados, strNomeTabela)
 
         Return ds
     End Function
@@ -1694,53 +1694,11 @@ Public Class MetodosGerais
         End Try
     End Function
 
-    ''' <summary>
-    ''' Fills the table from the recordset as OleDbDataAdapter.Fill does with an ADO recordset: a
-    ''' column per field (when the table has none yet) and a row per record from the current one to
-    ''' the end. OleDb reads an ADO recordset through COM, which this platform lacks, so the fields
-    ''' are read here.
-    ''' </summary>
-    Private Shared Sub PreencherComRecordset(ByVal dt As DataTable, ByVal rsDados As UAUADODB.Recordset)
-        If dt.Columns.Count = 0 Then
-            For i As Integer = 0 To rsDados.Fields.Count - 1
-                dt.Columns.Add(rsDados.Fields(i).Name, TipoDoCampoAdo(rsDados.Fields(i).Type))
-            Next
-        End If
-        Do While Not rsDados.EOF
-            Dim linha As DataRow = dt.NewRow()
-            For i As Integer = 0 To rsDados.Fields.Count - 1
-                Dim valor As Object = rsDados.Fields(i).Value
-                linha(rsDados.Fields(i).Name) = If(valor Is Nothing, DBNull.Value, valor)
-            Next
-            dt.Rows.Add(linha)
-            rsDados.MoveNext()
-        Loop
-    End Sub
-
-    ''' <summary>The .NET type OleDb gives a field of this ADO type.</summary>
-    Private Shared Function TipoDoCampoAdo(ByVal tipo As UAUADODB.DataTypeEnum) As Type
-        Select Case tipo
-            Case UAUADODB.DataTypeEnum.adTinyInt, UAUADODB.DataTypeEnum.adUnsignedTinyInt : Return GetType(Byte)
-            Case UAUADODB.DataTypeEnum.adSmallInt : Return GetType(Short)
-            Case UAUADODB.DataTypeEnum.adInteger, UAUADODB.DataTypeEnum.adUnsignedSmallInt : Return GetType(Integer)
-            Case UAUADODB.DataTypeEnum.adBigInt, UAUADODB.DataTypeEnum.adUnsignedInt : Return GetType(Long)
-            Case UAUADODB.DataTypeEnum.adSingle : Return GetType(Single)
-            Case UAUADODB.DataTypeEnum.adDouble : Return GetType(Double)
-            Case UAUADODB.DataTypeEnum.adCurrency, UAUADODB.DataTypeEnum.adDecimal, UAUADODB.DataTypeEnum.adNumeric, UAUADODB.DataTypeEnum.adVarNumeric : Return GetType(Decimal)
-            Case UAUADODB.DataTypeEnum.adBoolean : Return GetType(Boolean)
-            Case UAUADODB.DataTypeEnum.adDate, UAUADODB.DataTypeEnum.adDBDate, UAUADODB.DataTypeEnum.adDBTime, UAUADODB.DataTypeEnum.adDBTimeStamp : Return GetType(DateTime)
-            Case UAUADODB.DataTypeEnum.adGUID : Return GetType(Guid)
-            Case UAUADODB.DataTypeEnum.adBinary, UAUADODB.DataTypeEnum.adVarBinary, UAUADODB.DataTypeEnum.adLongVarBinary : Return GetType(Byte())
-            Case UAUADODB.DataTypeEnum.adVariant : Return GetType(Object)
-            Case Else : Return GetType(String)
-        End Select
-    End Function
-
     Public Shared Function ConverterRecordSetToDataSet(Rs As Object) As DataSet
         Dim ds As New DataSet()
         Dim dt As New DataTable
         Dim da As OleDbDataAdapter = New OleDbDataAdapter
-        PreencherComRecordset(dt, CType(Rs, UAUADODB.Recordset))
+        Global.Talledex.UAU.DAL.UAUADODBUtil.PreencherComRecordset(dt, Rs)
         ' The unnamed table receives the DataSet's default name, "Table1".
         ds.Tables.Add(dt)
         Return ds

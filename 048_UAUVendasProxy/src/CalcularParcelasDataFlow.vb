@@ -148,7 +148,7 @@ Public Class CalcularParcelasDataFlow
                 ' returned one.
                 If (ControladorThreads.configuracaoParcelas.TipoCalculoReceberRecebida() <> "ReceberRecebidaComPilha") Then
                     Ds = New DataSet
-                    AdoOledb.Fill(Ds, rst, "Parcelas")
+                    Global.Talledex.UAU.DAL.UAUADODBUtil.PreencherComRecordset(Ds, rst, "Parcelas")
                     rst = Nothing
                     dt = Ds.Tables(0)
                 End If

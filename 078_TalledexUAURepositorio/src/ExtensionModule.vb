@@ -34,7 +34,7 @@ Public Module ExtensionModule
             ' With no records, an empty list is returned rather than Nothing.
             If .QuantidadeRegistros > 0 Then
                 ' Copies the loaded recordset into a DataTable so rows can be read by index.
-                da.Fill(table, .Registros)
+                Global.Talledex.UAU.DAL.UAUADODBUtil.PreencherComRecordset(table, .Registros)
 
                 ' Rows are converted in parallel, so they finish in any order. QuantidadeRegistros
                 ' must not exceed the rows filled, or Rows(index) fails.
@@ -126,7 +126,7 @@ Public Module ExtensionModule
             Dim temp As New SortedDictionary(Of Integer, Object)
             With repositorio
                 If .QuantidadeRegistros > 0 Then
-                    da.Fill(table, .Registros)
+                    Global.Talledex.UAU.DAL.UAUADODBUtil.PreencherComRecordset(table, .Registros)
                     ' Same ordered parallel read as ToList. The lock is required because
                     ' SortedDictionary is not thread-safe.
                     Parallel.For(0, .QuantidadeRegistros,
@@ -179,7 +179,7 @@ Public Module ExtensionModule
 
         With repositorio
             If .QuantidadeRegistros > 0 Then
-                da.Fill(table, .Registros)
+                Global.Talledex.UAU.DAL.UAUADODBUtil.PreencherComRecordset(table, .Registros)
                 ' Only the first row is used; any further rows are ignored.
                 retorno = Populate(type, table.Rows(0))
             End If

@@ -529,7 +529,7 @@ Namespace NovidadesVersao
                     End If
                     ' The ADO Recordset is copied into the DataTable through the OleDb adapter's
                     ' Recordset overload.
-                    da.Fill(DTNovidades, Novidades)
+                    Global.Talledex.UAU.DAL.UAUADODBUtil.PreencherComRecordset(DTNovidades, Novidades)
                 End If
 
             Catch ex As Exception

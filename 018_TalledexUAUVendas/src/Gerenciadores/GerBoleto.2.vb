@@ -132,8 +132,8 @@ Namespace Gerenciadores
                 dadosDosBoletos = New Data.DataSet
 
 
-                parcelasBoletoAdapter.Fill(dadosDosBoletos, CarregarBoletosDasVendas(chavesDasVendas), "Boleto")
-                parcelasBoletoAdapter.Fill(dadosDosBoletos, CarregarParcelasDosBoletosDasVendas(chavesDasVendas), "RecebAuto")
+                Global.Talledex.UAU.DAL.UAUADODBUtil.PreencherComRecordset(dadosDosBoletos, CarregarBoletosDasVendas(chavesDasVendas), "Boleto")
+                Global.Talledex.UAU.DAL.UAUADODBUtil.PreencherComRecordset(dadosDosBoletos, CarregarParcelasDosBoletosDasVendas(chavesDasVendas), "RecebAuto")
 
                 Return tradutora.TraduzDataSetEmBoletos(dadosDosBoletos)
             Catch ex As Exception

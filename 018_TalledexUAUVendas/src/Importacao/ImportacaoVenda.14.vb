@@ -72,7 +72,7 @@ Namespace Importacao
 
             ' This OleDbDataAdapter.Fill overload copies the rows of an ADODB recordset into the
             ' DataTable.
-            objDataAdapter.Fill(objDataTable, objRS)
+            Global.Talledex.UAU.DAL.UAUADODBUtil.PreencherComRecordset(objDataTable, objRS)
 
             Return objDataTable
         End Function

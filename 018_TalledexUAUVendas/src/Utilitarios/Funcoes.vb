@@ -137,7 +137,7 @@ Public Class Funcoes
 		dsResultado = New DataSet
 
 		' This overload reads the ADO Recordset into a new DataTable named strNomeTabela.
-		daAdaptador.Fill(dsResultado, CType(rsDados, Object), strNomeTabela)
+		Global.Talledex.UAU.DAL.UAUADODBUtil.PreencherComRecordset(dsResultado, CType(rsDados, Object), strNomeTabela)
 
 		Return dsResultado
 

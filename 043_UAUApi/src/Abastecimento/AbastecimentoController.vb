@@ -48,7 +48,7 @@ Namespace Abastecimento
                 Dim daAbastecimento As New OleDb.OleDbDataAdapter
                 Dim dsAbastecimento As New DataSet
 
-                daAbastecimento.Fill(dsAbastecimento, appServiceAbastecimento.ConsultarAbastecimentoEquipamentoPorCodigoEquipamentoESequencia(request.codigo_equipamento, request.numero_sequencia).DefaultView, "Abastecimento")
+                Global.Talledex.UAU.DAL.UAUADODBUtil.PreencherComRecordset(dsAbastecimento, appServiceAbastecimento.ConsultarAbastecimentoEquipamentoPorCodigoEquipamentoESequencia(request.codigo_equipamento, request.numero_sequencia).DefaultView, "Abastecimento")
 
                 Return Utilitarios.RetornaDataSetJson(dsAbastecimento)
 
@@ -89,7 +89,7 @@ Namespace Abastecimento
                 Dim daAbastecimento As New OleDb.OleDbDataAdapter
                 Dim dsAbastecimento As New DataSet
 
-                daAbastecimento.Fill(dsAbastecimento, appServiceAbastecimento.ConsultarAbastecimentoEquipamentoPorCodigoEquipamentoEPeriodo(request.codigo_equipamento, request.periodo_de, request.periodo_ate).DefaultView, "Abastecimento")
+                Global.Talledex.UAU.DAL.UAUADODBUtil.PreencherComRecordset(dsAbastecimento, appServiceAbastecimento.ConsultarAbastecimentoEquipamentoPorCodigoEquipamentoEPeriodo(request.codigo_equipamento, request.periodo_de, request.periodo_ate).DefaultView, "Abastecimento")
 
                 Return Utilitarios.RetornaDataSetJson(dsAbastecimento)
 

@@ -881,7 +881,7 @@ Public Class AcompContratosController
         RecordsetToDataSet = New DataSet
         Dim Dt As New DataTable
         Dim da As New System.Data.OleDb.OleDbDataAdapter
-        da.Fill(Dt, Rs)
+        Global.Talledex.UAU.DAL.UAUADODBUtil.PreencherComRecordset(Dt, Rs)
         RecordsetToDataSet.Tables.Add(Dt)
     End Function
 

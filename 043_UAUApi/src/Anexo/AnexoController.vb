@@ -183,7 +183,7 @@ Namespace Anexo
                 Dim oleDbDataAdapter1 As New OleDb.OleDbDataAdapter()
                 Dim grid As New DataSet
 
-                oleDbDataAdapter1.Fill(grid, ger.ConsultarArquivoPorIdentificador(request.identificador, "").DefaultView, "ArquivoVinculado")
+                Global.Talledex.UAU.DAL.UAUADODBUtil.PreencherComRecordset(grid, ger.ConsultarArquivoPorIdentificador(request.identificador, "").DefaultView, "ArquivoVinculado")
 
                 Return Utilitarios.RetornaDataSetJson(grid)
 

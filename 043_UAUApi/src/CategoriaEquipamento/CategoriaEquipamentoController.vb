@@ -18,7 +18,7 @@ Namespace CategoriaEquipamento
                 Dim objInfo As New GerCategoriaEquipamento
                 Dim Ds As New DataSet
                 Dim dba As New OleDbDataAdapter
-                dba.Fill(Ds, DirectCast(objInfo.ConsultarDadosPorChave(request.codigo), BusinessEntity).DefaultView, "CategoriaEquipamento")
+                Global.Talledex.UAU.DAL.UAUADODBUtil.PreencherComRecordset(Ds, DirectCast(objInfo.ConsultarDadosPorChave(request.codigo), BusinessEntity).DefaultView, "CategoriaEquipamento")
                 Return Utilitarios.RetornaDataSetJson(Ds)
             Catch ex As Exception
                 Return ResponseHandler.ServerError(ex, "")
@@ -32,7 +32,7 @@ Namespace CategoriaEquipamento
                 Dim objInfo As New GerCategoriaEquipamento
                 Dim Ds As New DataSet
                 Dim dba As New OleDbDataAdapter
-                dba.Fill(Ds, DirectCast(objInfo.ConsultarTodosDados(), BusinessEntity).DefaultView, "CategoriaEquipamento")
+                Global.Talledex.UAU.DAL.UAUADODBUtil.PreencherComRecordset(Ds, DirectCast(objInfo.ConsultarTodosDados(), BusinessEntity).DefaultView, "CategoriaEquipamento")
                 Return Utilitarios.RetornaDataSetJson(Ds)
             Catch ex As Exception
                 Return ResponseHandler.ServerError(ex, "")
@@ -46,7 +46,7 @@ Namespace CategoriaEquipamento
                 Dim objInfo As New GerCategoriaEquipamento
                 Dim Ds As New DataSet
                 Dim dba As New OleDbDataAdapter
-                dba.Fill(Ds, DirectCast(objInfo.ConsultarDadosPorDescricao(request.descricao), BusinessEntity).DefaultView, "CategoriaEquipamento")
+                Global.Talledex.UAU.DAL.UAUADODBUtil.PreencherComRecordset(Ds, DirectCast(objInfo.ConsultarDadosPorDescricao(request.descricao), BusinessEntity).DefaultView, "CategoriaEquipamento")
                 Return Utilitarios.RetornaDataSetJson(Ds)
             Catch ex As Exception
                 Return ResponseHandler.ServerError(ex, "")

@@ -29,7 +29,7 @@ Namespace CorEquipamento
                 Dim oDs As New DataSet
                 Dim adapter As New OleDbDataAdapter
 
-                adapter.Fill(oDs, obj_cor_equipamento.ConsultarDadosPorChave(request.codigo).DefaultView, "CorEquipamento")
+                Global.Talledex.UAU.DAL.UAUADODBUtil.PreencherComRecordset(oDs, obj_cor_equipamento.ConsultarDadosPorChave(request.codigo).DefaultView, "CorEquipamento")
                 Return Utilitarios.RetornaDataSetJson(oDs)
             Catch ex As Exception
                 Return ResponseHandler.ServerError(ex)
@@ -48,7 +48,7 @@ Namespace CorEquipamento
                 Dim oDs As New DataSet
                 Dim adapter As New OleDbDataAdapter
 
-                adapter.Fill(oDs, obj_cor_equipamento.ConsultarTodosDados.DefaultView, "CorEquipamento")
+                Global.Talledex.UAU.DAL.UAUADODBUtil.PreencherComRecordset(oDs, obj_cor_equipamento.ConsultarTodosDados.DefaultView, "CorEquipamento")
                 Return Utilitarios.RetornaDataSetJson(oDs)
             Catch ex As Exception
                 Return ResponseHandler.ServerError(ex)
@@ -66,7 +66,7 @@ Namespace CorEquipamento
                 Dim oDs As New DataSet
                 Dim adapter As New OleDbDataAdapter
 
-                adapter.Fill(oDs, obj_cor_equipamento.ConsultarDadosPorDescricao(request.descricao).DefaultView, "CorEquipamento")
+                Global.Talledex.UAU.DAL.UAUADODBUtil.PreencherComRecordset(oDs, obj_cor_equipamento.ConsultarDadosPorDescricao(request.descricao).DefaultView, "CorEquipamento")
                 Return Utilitarios.RetornaDataSetJson(oDs)
             Catch ex As Exception
                 Return ResponseHandler.ServerError(ex)

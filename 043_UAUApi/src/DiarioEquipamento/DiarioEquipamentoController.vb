@@ -16,7 +16,7 @@ Namespace DiarioEquipamento
                 Dim dt As New DataSet
                 Dim da As New OleDb.OleDbDataAdapter
 
-                da.Fill(dt, bus.ConsultarDadosPorCodigoESequencia(request.codigo, request.numero_sequencia).DefaultView, "DiarioEquipamento")
+                Global.Talledex.UAU.DAL.UAUADODBUtil.PreencherComRecordset(dt, bus.ConsultarDadosPorCodigoESequencia(request.codigo, request.numero_sequencia).DefaultView, "DiarioEquipamento")
 
                 Return Utilitarios.RetornaDataSetJson(dt)
 
@@ -33,7 +33,7 @@ Namespace DiarioEquipamento
                 Dim da As New OleDb.OleDbDataAdapter
                 Dim dt As New DataSet
 
-                da.Fill(dt, bus.ConsultarDadosPorCodigoEPeriodo(request.codigo, request.periodo_de, request.periodo_ate, request.operador).DefaultView, "DiarioEquipamento")
+                Global.Talledex.UAU.DAL.UAUADODBUtil.PreencherComRecordset(dt, bus.ConsultarDadosPorCodigoEPeriodo(request.codigo, request.periodo_de, request.periodo_ate, request.operador).DefaultView, "DiarioEquipamento")
 
                 Return Utilitarios.RetornaDataSetJson(dt)
 

@@ -37,7 +37,7 @@ Namespace Localidade
 
                 ' The Fill overload that takes an object reads it as an ADO Recordset or Record
                 ' and copies its rows into a table named "Cidades".
-                Da1.Fill(Ds1, resultado.DefaultView, "Cidades")
+                Global.Talledex.UAU.DAL.UAUADODBUtil.PreencherComRecordset(Ds1, resultado.DefaultView, "Cidades")
 
                 Return Utilitarios.RetornaDataSetJson(Ds1)
             Catch ex As Exception
@@ -72,7 +72,7 @@ Namespace Localidade
 
                 resultado = gerLocal.ConsultarCadastroUF(request.estado)
 
-                Da1.Fill(Ds1, resultado.DefaultView, "CadastroUF")
+                Global.Talledex.UAU.DAL.UAUADODBUtil.PreencherComRecordset(Ds1, resultado.DefaultView, "CadastroUF")
 
                 Return Utilitarios.RetornaDataSetJson(Ds1)
             Catch ex As Exception
@@ -92,7 +92,7 @@ Namespace Localidade
                 ' the CEP filled.
                 resultado = gerLocal.ConsultarCEP(request.cep, request.logr, request.bairro, request.cidade, request.estado, False)
 
-                Da1.Fill(Ds1, resultado.DefaultView, "Bairro")
+                Global.Talledex.UAU.DAL.UAUADODBUtil.PreencherComRecordset(Ds1, resultado.DefaultView, "Bairro")
 
                 Return Utilitarios.RetornaDataSetJson(Ds1)
             Catch ex As Exception
@@ -138,7 +138,7 @@ Namespace Localidade
                 ' The second argument is always 0 here. Only request.num_cid varies.
                 resultado = gerLocal.ConsultarBairroPorCidade(request.num_cid, 0)
 
-                Da1.Fill(Ds1, resultado.DefaultView, "Bairro")
+                Global.Talledex.UAU.DAL.UAUADODBUtil.PreencherComRecordset(Ds1, resultado.DefaultView, "Bairro")
 
                 Return Utilitarios.RetornaDataSetJson(Ds1)
             Catch ex As Exception
@@ -226,7 +226,7 @@ Namespace Localidade
                 ' are empty strings.
                 resultado = gerLocal.ConsultarCEP(request.Cep, "", "", "", "", True)
 
-                Da1.Fill(Ds1, resultado.DefaultView, "Bairro")
+                Global.Talledex.UAU.DAL.UAUADODBUtil.PreencherComRecordset(Ds1, resultado.DefaultView, "Bairro")
 
                 ' Produces one LocalidadeResponse per returned row, in row order.
                 For Index = 0 To Ds1.Tables(0).Rows.Count - 1

@@ -288,7 +288,7 @@ Namespace Pessoas
                 ' Recordset or Record, so ConsultarPesFisComSalario has to return one. That is
                 ' also why the adapter needs no SelectCommand. The rows land in a DataTable named
                 ' PesFis.
-                da.Fill(ds, repGerPessoas.ConsultarPesFisComSalario(request.codigopessoa_fis), "PesFis")
+                Global.Talledex.UAU.DAL.UAUADODBUtil.PreencherComRecordset(ds, repGerPessoas.ConsultarPesFisComSalario(request.codigopessoa_fis), "PesFis")
 
                 Return RetornaDataSetJson(ds)
             Catch ex As Exception

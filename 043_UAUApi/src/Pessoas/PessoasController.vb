@@ -45,7 +45,7 @@ Namespace Pessoas
                 Dim ds As New DataSet ' Conjunto de dados que contera as informacoes
                 Dim da As New OleDbDataAdapter ' objeto de acesso aos dados
 
-                da.Fill(ds, pessoas.ConsultarProfissoes(request.status).DefaultView, "Profissao")
+                Global.Talledex.UAU.DAL.UAUADODBUtil.PreencherComRecordset(ds, pessoas.ConsultarProfissoes(request.status).DefaultView, "Profissao")
 
                 Return Utilitarios.RetornaDataSetJson(ds)
 
@@ -65,7 +65,7 @@ Namespace Pessoas
                 Dim ds As New DataSet ' Conjunto de dados que contera as informacoes
                 Dim da As New OleDbDataAdapter ' objeto de acesso aos dados
 
-                da.Fill(ds, pessoas.ConsultarProfissaoChave(request.codigo_profissao).DefaultView, "Profissao")
+                Global.Talledex.UAU.DAL.UAUADODBUtil.PreencherComRecordset(ds, pessoas.ConsultarProfissaoChave(request.codigo_profissao).DefaultView, "Profissao")
 
                 Return Utilitarios.RetornaDataSetJson(ds)
 
@@ -128,7 +128,7 @@ Namespace Pessoas
                 Dim ds As New DataSet ' Conjunto de dados que contera as informacoes
                 Dim da As New OleDbDataAdapter ' objeto de acesso aos dados
 
-                da.Fill(ds, pessoas.ConsultarPesJurCodigo(request.codigopessoa_jur).DefaultView, "PesJur")
+                Global.Talledex.UAU.DAL.UAUADODBUtil.PreencherComRecordset(ds, pessoas.ConsultarPesJurCodigo(request.codigopessoa_jur).DefaultView, "PesJur")
 
                 Return Utilitarios.RetornaDataSetJson(ds)
 
@@ -148,7 +148,7 @@ Namespace Pessoas
                 Dim ds As New DataSet ' Conjunto de dados que contera as informacoes
                 Dim da As New OleDbDataAdapter ' objeto de acesso aos dados
 
-                da.Fill(ds, pessoas.ConsultarPessoasPorChave(request.codigo_pessoa).DefaultView, "Pessoas")
+                Global.Talledex.UAU.DAL.UAUADODBUtil.PreencherComRecordset(ds, pessoas.ConsultarPessoasPorChave(request.codigo_pessoa).DefaultView, "Pessoas")
 
                 Return Utilitarios.RetornaDataSetJson(ds)
 

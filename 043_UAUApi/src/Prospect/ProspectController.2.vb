@@ -31,7 +31,7 @@ Namespace Prospect
             Dim da As OleDb.OleDbDataAdapter
             ds = New DataSet
             da = New OleDb.OleDbDataAdapter
-            da.Fill(ds, objTel.DefaultView, "ProspectTel")
+            Global.Talledex.UAU.DAL.UAUADODBUtil.PreencherComRecordset(ds, objTel.DefaultView, "ProspectTel")
             Return ds
          Catch ex As Exception
             Throw
@@ -60,7 +60,7 @@ Namespace Prospect
             Dim da As OleDb.OleDbDataAdapter
             ds = New DataSet
             da = New OleDb.OleDbDataAdapter
-            da.Fill(ds, objPes.DefaultView, "Pessoas")
+            Global.Talledex.UAU.DAL.UAUADODBUtil.PreencherComRecordset(ds, objPes.DefaultView, "Pessoas")
             Return Utilitarios.RetornaDataSetJson(ds)
          Catch ex As Exception
             Return ResponseHandler.ServerError(ex, "")
@@ -82,8 +82,8 @@ Namespace Prospect
             Dim da As OleDb.OleDbDataAdapter
             ds = New DataSet
             da = New OleDb.OleDbDataAdapter
-            da.Fill(ds, objPes.DefaultView, "Pessoas")
-            da.Fill(ds, objTel.DefaultView, "PesTel")
+            Global.Talledex.UAU.DAL.UAUADODBUtil.PreencherComRecordset(ds, objPes.DefaultView, "Pessoas")
+            Global.Talledex.UAU.DAL.UAUADODBUtil.PreencherComRecordset(ds, objTel.DefaultView, "PesTel")
             Return Utilitarios.RetornaDataSetJson(ds)
          Catch ex As Exception
             Return ResponseHandler.ServerError(ex, "")
@@ -103,7 +103,7 @@ Namespace Prospect
             Dim da As OleDb.OleDbDataAdapter
             ds = New DataSet
             da = New OleDb.OleDbDataAdapter
-            da.Fill(ds, objPes.DefaultView, "Pessoas")
+            Global.Talledex.UAU.DAL.UAUADODBUtil.PreencherComRecordset(ds, objPes.DefaultView, "Pessoas")
             Return Utilitarios.RetornaDataSetJson(ds)
          Catch ex As Exception
             Return ResponseHandler.ServerError(ex, "")
@@ -155,7 +155,7 @@ Namespace Prospect
             Dim da As OleDb.OleDbDataAdapter
             ds = New DataSet
             da = New OleDb.OleDbDataAdapter
-            da.Fill(ds, objHie.DefaultView, "HierarquiaIntegrante")
+            Global.Talledex.UAU.DAL.UAUADODBUtil.PreencherComRecordset(ds, objHie.DefaultView, "HierarquiaIntegrante")
             Return Utilitarios.RetornaDataSetJson(ds)
          Catch ex As Exception
             Return ResponseHandler.ServerError(ex, "")
@@ -174,7 +174,7 @@ Namespace Prospect
             Dim da As OleDb.OleDbDataAdapter
             ds = New DataSet
             da = New OleDb.OleDbDataAdapter
-            da.Fill(ds, objHie.DefaultView, "Hierarquia")
+            Global.Talledex.UAU.DAL.UAUADODBUtil.PreencherComRecordset(ds, objHie.DefaultView, "Hierarquia")
             Return Utilitarios.RetornaDataSetJson(ds)
          Catch ex As Exception
             Return ResponseHandler.ServerError(ex, "")
@@ -204,7 +204,7 @@ Namespace Prospect
             Dim da As OleDb.OleDbDataAdapter
             ds = New DataSet
             da = New OleDb.OleDbDataAdapter
-            da.Fill(ds, objHie.DefaultView, "HierarquiaIntegrante")
+            Global.Talledex.UAU.DAL.UAUADODBUtil.PreencherComRecordset(ds, objHie.DefaultView, "HierarquiaIntegrante")
             Return Utilitarios.RetornaDataSetJson(ds)
          Catch ex As Exception
             Return ResponseHandler.ServerError(ex, "")
@@ -225,7 +225,7 @@ Namespace Prospect
             Dim da As OleDb.OleDbDataAdapter
             ds = New DataSet
             da = New OleDb.OleDbDataAdapter
-            da.Fill(ds, objOrg.DefaultView, "CanalDeComunicacao")
+            Global.Talledex.UAU.DAL.UAUADODBUtil.PreencherComRecordset(ds, objOrg.DefaultView, "CanalDeComunicacao")
             Return Utilitarios.RetornaDataSetJson(ds)
 
          Catch ex As Exception

@@ -25,7 +25,7 @@ Namespace Prospect
                 prosp = GerProspect.ConsultarProspectPorChave(request.cod_prospect)
                 Dim ds As New DataSet
                 Dim da As New System.Data.OleDb.OleDbDataAdapter
-                da.Fill(ds, prosp.DefaultView, "Prospect")
+                Global.Talledex.UAU.DAL.UAUADODBUtil.PreencherComRecordset(ds, prosp.DefaultView, "Prospect")
                 Dim json = ds.RetornaDataSetJson
                 Return json
             Catch Ex As Exception
@@ -39,7 +39,7 @@ Namespace Prospect
                 Dim GerProspect As New GerProspect
                 Dim ds As New DataSet
                 Dim da As New System.Data.OleDb.OleDbDataAdapter
-                da.Fill(ds, GerProspect.ConsultarProspect(request.enum_opcao, request.codigo_prospect, request.enum_visao, request.permissao, False, False), "Prospect")
+                Global.Talledex.UAU.DAL.UAUADODBUtil.PreencherComRecordset(ds, GerProspect.ConsultarProspect(request.enum_opcao, request.codigo_prospect, request.enum_visao, request.permissao, False, False), "Prospect")
                 Dim json = ds.RetornaDataSetJson
                 Return json
             Catch Ex As Exception
@@ -58,8 +58,8 @@ Namespace Prospect
 
                 Dim ds As New DataSet
                 Dim da As New System.Data.OleDb.OleDbDataAdapter
-                da.Fill(ds, prosp.DefaultView, "Prospect")
-                da.Fill(ds, telefones.DefaultView, "ProspectTel")
+                Global.Talledex.UAU.DAL.UAUADODBUtil.PreencherComRecordset(ds, prosp.DefaultView, "Prospect")
+                Global.Talledex.UAU.DAL.UAUADODBUtil.PreencherComRecordset(ds, telefones.DefaultView, "ProspectTel")
 
                 Dim json = ds.RetornaDataSetJson
                 Return json
@@ -81,18 +81,18 @@ Namespace Prospect
 
                 enderecoPri = New Repositorio.ProspectEndereco
                 enderecoPri = GerProspect.ConsultarEnderecoProspectPorChave(request.num_ppt, 0)
-                da.Fill(ds, enderecoPri.DefaultView, "EnderecoPrincipal")
+                Global.Talledex.UAU.DAL.UAUADODBUtil.PreencherComRecordset(ds, enderecoPri.DefaultView, "EnderecoPrincipal")
 
                 enderecoCob = New Repositorio.ProspectEndereco
                 enderecoCob = GerProspect.ConsultarEnderecoProspectPorChave(request.num_ppt, 1)
-                da.Fill(ds, enderecoCob.DefaultView, "EnderecoCobranca")
+                Global.Talledex.UAU.DAL.UAUADODBUtil.PreencherComRecordset(ds, enderecoCob.DefaultView, "EnderecoCobranca")
 
                 If request.tipo_ppt = GerPessoas.EnumTipoPessoa.Juridica Then
                     'endereco comercial
                     Dim enderecoCom As New Repositorio.ProspectEndereco
                     enderecoCom = GerProspect.ConsultarEnderecoProspectPorChave(request.num_ppt, 2)
                     If Not enderecoCom.DefaultView.EOF Then
-                        da.Fill(ds, enderecoCom.DefaultView, "EnderecoComercial")
+                        Global.Talledex.UAU.DAL.UAUADODBUtil.PreencherComRecordset(ds, enderecoCom.DefaultView, "EnderecoComercial")
                     End If
                 End If
 
@@ -332,7 +332,7 @@ Namespace Prospect
                 hist_respons = GerProspect.ConsultarHistoricoResponsPorProspect(request.num_prosp, request.codpes_respons, False)
                 Dim ds As New DataSet
                 Dim da As New System.Data.OleDb.OleDbDataAdapter
-                da.Fill(ds, hist_respons.DefaultView, "ProspectHistoricoRespons")
+                Global.Talledex.UAU.DAL.UAUADODBUtil.PreencherComRecordset(ds, hist_respons.DefaultView, "ProspectHistoricoRespons")
                 Dim json = ds.RetornaDataSetJson
                 Return json
             Catch Ex As Exception

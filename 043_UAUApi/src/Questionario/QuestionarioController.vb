@@ -101,7 +101,7 @@ Namespace Questionario
 
                 dt.TableName = "QuestionarioPocket"
                 Dim dap As New System.Data.OleDb.OleDbDataAdapter
-                dap.Fill(dt, repQuestionario.DefaultView)
+                Global.Talledex.UAU.DAL.UAUADODBUtil.PreencherComRecordset(dt, repQuestionario.DefaultView)
                 ds.Tables.Add(dt)
 
                 Return Utilitarios.RetornaDataSetJson(ds)
@@ -313,7 +313,7 @@ Namespace Questionario
             Dim dap As New System.Data.OleDb.OleDbDataAdapter
             Try
                 repRespostas = gerQuestionario.ConsultarRespostasPorQuestionario(request.num_form, request.identificador)
-                dap.Fill(dt, repRespostas.DefaultView)
+                Global.Talledex.UAU.DAL.UAUADODBUtil.PreencherComRecordset(dt, repRespostas.DefaultView)
                 For Each dr As DataRow In dt.Rows
                     repRespostas.Delete(dr("IdentQuest_Resp"), dr("Num_Resp"), dr("NumForm_Resp"), dr("NumPergForm_Resp"), dr("NumValResp_Resp"))
                 Next

@@ -43,7 +43,7 @@ Public Class TerrenoController
             Dim ofertaTerrenoRegistro As Repositorio.OfertaTerreno = gerTerreno.ConsultarPropostaPorChave(request.codigo_terreno, request.numero_proposta)
             Dim ds As New DataSet
             Dim da As New System.Data.OleDb.OleDbDataAdapter
-            da.Fill(ds, ofertaTerrenoRegistro.DefaultView, "OfertaTerreno")
+            Global.Talledex.UAU.DAL.UAUADODBUtil.PreencherComRecordset(ds, ofertaTerrenoRegistro.DefaultView, "OfertaTerreno")
             Return Utilitarios.RetornaDataSetJson(ds)
         Catch ex As Exception
             Return ResponseHandler.ServerError(ex, "")
@@ -87,7 +87,7 @@ Public Class TerrenoController
             terrenosDesmembradosRegistro = gerTerreno.ConsultarTerrenoDesmembrado(request.codigoterreno_orig)
             Dim ds As New DataSet
             Dim da As New System.Data.OleDb.OleDbDataAdapter
-            da.Fill(ds, terrenosDesmembradosRegistro.DefaultView, "Terreno")
+            Global.Talledex.UAU.DAL.UAUADODBUtil.PreencherComRecordset(ds, terrenosDesmembradosRegistro.DefaultView, "Terreno")
             Return Utilitarios.RetornaDataSetJson(ds)
         Catch ex As Exception
             Return ResponseHandler.ServerError(ex, "")
@@ -102,7 +102,7 @@ Public Class TerrenoController
             coordenadasRegistro = gerCoordenadasTerreno.ConsultarCoordenadas(request.codigo_terreno)
             Dim ds As New DataSet
             Dim da As New System.Data.OleDb.OleDbDataAdapter
-            da.Fill(ds, coordenadasRegistro.DefaultView, "CoordenadasTerreno")
+            Global.Talledex.UAU.DAL.UAUADODBUtil.PreencherComRecordset(ds, coordenadasRegistro.DefaultView, "CoordenadasTerreno")
             Return Utilitarios.RetornaDataSetJson(ds)
         Catch ex As Exception
             Return ResponseHandler.ServerError(ex, "")
@@ -117,7 +117,7 @@ Public Class TerrenoController
             terrenoRegistro = gerTerreno.ConsultarArquivosVinculadosAoTerrenoPorCodigoTerr(request.codigo_terreno)
             Dim ds As New DataSet
             Dim da As New System.Data.OleDb.OleDbDataAdapter
-            da.Fill(ds, terrenoRegistro.DefaultView, "Terreno")
+            Global.Talledex.UAU.DAL.UAUADODBUtil.PreencherComRecordset(ds, terrenoRegistro.DefaultView, "Terreno")
             Return Utilitarios.RetornaDataSetJson(ds)
         Catch ex As Exception
             Return ResponseHandler.ServerError(ex, "")
@@ -147,7 +147,7 @@ Public Class TerrenoController
             terrenoRegistro = gerTerreno.ConsultarTerrenoPorCodigoAgenciador(request.codigo_agenciador)
             Dim ds As New DataSet
             Dim da As New System.Data.OleDb.OleDbDataAdapter
-            da.Fill(ds, terrenoRegistro.DefaultView, "Terreno")
+            Global.Talledex.UAU.DAL.UAUADODBUtil.PreencherComRecordset(ds, terrenoRegistro.DefaultView, "Terreno")
             Return Utilitarios.RetornaDataSetJson(ds)
         Catch ex As Exception
             Return ResponseHandler.ServerError(ex, "")
@@ -179,7 +179,7 @@ Public Class TerrenoController
             terrenoRegistro = gerTerreno.ConsultarTerrenoPorChave(request.codigo_terreno)
             Dim ds As New DataSet
             Dim da As New System.Data.OleDb.OleDbDataAdapter
-            da.Fill(ds, terrenoRegistro.DefaultView, "Terreno")
+            Global.Talledex.UAU.DAL.UAUADODBUtil.PreencherComRecordset(ds, terrenoRegistro.DefaultView, "Terreno")
             Return Utilitarios.RetornaDataSetJson(ds)
         Catch ex As Exception
             Return ResponseHandler.ServerError(ex, "")
@@ -194,7 +194,7 @@ Public Class TerrenoController
             terrenoRegistro = gerTerreno.ConsultarPropostaDoTerreno(request.codigo_terreno)
             Dim ds As New DataSet
             Dim da As New System.Data.OleDb.OleDbDataAdapter
-            da.Fill(ds, terrenoRegistro.DefaultView, "Terreno")
+            Global.Talledex.UAU.DAL.UAUADODBUtil.PreencherComRecordset(ds, terrenoRegistro.DefaultView, "Terreno")
             Return Utilitarios.RetornaDataSetJson(ds)
         Catch ex As Exception
             Return ResponseHandler.ServerError(ex, "")

@@ -30,7 +30,7 @@ Public Class TipoCombustivelController
             Dim retorno As New DataSet
             Dim adapterPadrao As New OleDbDataAdapter
 
-            adapterPadrao.Fill(retorno, tipoCombustivel.ConsultarTiposCombustiveisPorDescricao(request.descricao).DefaultView, "TipoCombustivel")
+            Global.Talledex.UAU.DAL.UAUADODBUtil.PreencherComRecordset(retorno, tipoCombustivel.ConsultarTiposCombustiveisPorDescricao(request.descricao).DefaultView, "TipoCombustivel")
 
             Return Utilitarios.RetornaDataSetJson(retorno)
 
@@ -48,7 +48,7 @@ Public Class TipoCombustivelController
             Dim retorno As New DataSet
             Dim adapterPadrao As New OleDbDataAdapter
 
-            adapterPadrao.Fill(retorno, tipoCombustivel.ConsultarTodosTiposCombustiveis.DefaultView, "TipoCombustivel")
+            Global.Talledex.UAU.DAL.UAUADODBUtil.PreencherComRecordset(retorno, tipoCombustivel.ConsultarTodosTiposCombustiveis.DefaultView, "TipoCombustivel")
 
             Return Utilitarios.RetornaDataSetJson(retorno)
 
@@ -66,7 +66,7 @@ Public Class TipoCombustivelController
             Dim retorno As New DataSet
             Dim adapterPadrao As New OleDbDataAdapter
 
-            adapterPadrao.Fill(retorno, tipoCombustivel.ConsultarTipoCombustivelPorChave(request.codigotipo_comb).DefaultView, "TipoCombustivel")
+            Global.Talledex.UAU.DAL.UAUADODBUtil.PreencherComRecordset(retorno, tipoCombustivel.ConsultarTipoCombustivelPorChave(request.codigotipo_comb).DefaultView, "TipoCombustivel")
 
             Return Utilitarios.RetornaDataSetJson(retorno)
 

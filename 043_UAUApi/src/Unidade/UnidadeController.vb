@@ -26,7 +26,7 @@ Public Class UnidadeController
             Dim Dataset As DataSet = New DataSet()
 
             Dim Adapter As OleDbDataAdapter = New OleDbDataAdapter()
-            Adapter.Fill(Dataset, Unidade.ConsultarTodasUnidades.DefaultView, "Unidade")
+            Global.Talledex.UAU.DAL.UAUADODBUtil.PreencherComRecordset(Dataset, Unidade.ConsultarTodasUnidades.DefaultView, "Unidade")
 
             Return Utilitarios.RetornaDataSetJson(Dataset)
         Catch ex As Exception
@@ -40,7 +40,7 @@ Public Class UnidadeController
             Dim Dataset As DataSet = New DataSet()
 
             Dim Adapter As OleDbDataAdapter = New OleDbDataAdapter()
-            Adapter.Fill(Dataset, Unidade.ConsultarUnidadesPorTipoUnidade(request.tipo_unidade).DefaultView, "Unidade")
+            Global.Talledex.UAU.DAL.UAUADODBUtil.PreencherComRecordset(Dataset, Unidade.ConsultarUnidadesPorTipoUnidade(request.tipo_unidade).DefaultView, "Unidade")
 
             Return Utilitarios.RetornaDataSetJson(Dataset)
         Catch ex As Exception
@@ -56,7 +56,7 @@ Public Class UnidadeController
         Try
             If Not IsNothing(request.codigo_insumo) AndAlso request.codigo_insumo.Trim <> "" Then
 
-                Adapter.Fill(Dataset, Unidade.ConsultarUnidadePorInsumo(request.codigo_insumo, request.colunacodigo_insumo, False, False).DefaultView, "Unidade")
+                Global.Talledex.UAU.DAL.UAUADODBUtil.PreencherComRecordset(Dataset, Unidade.ConsultarUnidadePorInsumo(request.codigo_insumo, request.colunacodigo_insumo, False, False).DefaultView, "Unidade")
 
             End If
 

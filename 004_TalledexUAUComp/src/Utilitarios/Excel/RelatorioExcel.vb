@@ -19,7 +19,7 @@ Public Class RelatorioExcel
             Dim adapter As New System.Data.OleDb.OleDbDataAdapter
             Dim ds As New DataSet
 
-            adapter.Fill(ds, sqlEntity.LoadSqlRecordset(consultaSQL), "Planilha1")
+            Global.Talledex.UAU.DAL.UAUADODBUtil.PreencherComRecordset(ds, sqlEntity.LoadSqlRecordset(consultaSQL), "Planilha1")
 
             Return ds
 

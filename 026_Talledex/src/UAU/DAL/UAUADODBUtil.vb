@@ -1252,5 +1252,56 @@ Public Module UAUADODBUtil
     End Enum
 
 
+    ''' <summary>
+    ''' Fills the table from the recordset as OleDbDataAdapter.Fill does with an ADO recordset: a
+    ''' column per field (when the table has none yet) and a row per record from the current one to
+    ''' the end. OleDb reaches an ADO recordset through COM, which this platform lacks (Mono answers
+    ''' NotImplementedException), so the fields are read here.
+    ''' </summary>
+    Public Sub PreencherComRecordset(ByVal tabela As DataTable, ByVal recordset As Object)
+        Dim rs As UAUADODB.Recordset = CType(recordset, UAUADODB.Recordset)
+        If tabela.Columns.Count = 0 Then
+            For i As Integer = 0 To rs.Fields.Count - 1
+                tabela.Columns.Add(rs.Fields(i).Name, TipoDoCampoAdo(rs.Fields(i).Type))
+            Next
+        End If
+        Do While Not rs.EOF
+            Dim linha As DataRow = tabela.NewRow()
+            For i As Integer = 0 To rs.Fields.Count - 1
+                Dim valor As Object = rs.Fields(i).Value
+                linha(rs.Fields(i).Name) = If(valor Is Nothing, DBNull.Value, valor)
+            Next
+            tabela.Rows.Add(linha)
+            rs.MoveNext()
+        Loop
+    End Sub
+
+    ''' <summary>
+    ''' Fills the table of the data set named nomeTabela (added when missing), as
+    ''' OleDbDataAdapter.Fill(dataSet, recordset, srcTable) does.
+    ''' </summary>
+    Public Sub PreencherComRecordset(ByVal dados As DataSet, ByVal recordset As Object, ByVal nomeTabela As String)
+        PreencherComRecordset(If(dados.Tables(nomeTabela), dados.Tables.Add(nomeTabela)), recordset)
+    End Sub
+
+    ''' <summary>The .NET type OleDb gives a field of this ADO type.</summary>
+    Private Function TipoDoCampoAdo(ByVal tipo As UAUADODB.DataTypeEnum) As Type
+        Select Case tipo
+            Case DataTypeEnum.adTinyInt, DataTypeEnum.adUnsignedTinyInt : Return GetType(Byte)
+            Case DataTypeEnum.adSmallInt : Return GetType(Short)
+            Case DataTypeEnum.adInteger, DataTypeEnum.adUnsignedSmallInt : Return GetType(Integer)
+            Case DataTypeEnum.adBigInt, DataTypeEnum.adUnsignedInt : Return GetType(Long)
+            Case DataTypeEnum.adSingle : Return GetType(Single)
+            Case DataTypeEnum.adDouble : Return GetType(Double)
+            Case DataTypeEnum.adCurrency, DataTypeEnum.adDecimal, DataTypeEnum.adNumeric, DataTypeEnum.adVarNumeric : Return GetType(Decimal)
+            Case DataTypeEnum.adBoolean : Return GetType(Boolean)
+            Case DataTypeEnum.adDate, DataTypeEnum.adDBDate, DataTypeEnum.adDBTime, DataTypeEnum.adDBTimeStamp : Return GetType(DateTime)
+            Case DataTypeEnum.adGUID : Return GetType(Guid)
+            Case DataTypeEnum.adBinary, DataTypeEnum.adVarBinary, DataTypeEnum.adLongVarBinary : Return GetType(Byte())
+            Case DataTypeEnum.adVariant : Return GetType(Object)
+            Case Else : Return GetType(String)
+        End Select
+    End Function
+
 End Module
 End Namespace

@@ -276,7 +276,7 @@ GROUP BY Dados.CodEmp_cfg"
                     Throw New Exception("Erro interno em ConsultarValoresPagosIRPF.")
                 Else
                     rs = CreateRecordsetByTable(sRet)
-                    adapter.Fill(retDb, rs)
+                    Global.Talledex.UAU.DAL.UAUADODBUtil.PreencherComRecordset(retDb, rs)
                     ' The table is copied so the DataSet does not keep the DataTable that the
                     ' adapter fills.
                     ret.Tables.Add(retDb.Copy)
@@ -295,7 +295,7 @@ GROUP BY Dados.CodEmp_cfg"
                     ' A fresh DataTable stops the second fill from appending into the first
                     ' table's rows.
                     retDb = New DataTable
-                    adapter.Fill(retDb, rs1)
+                    Global.Talledex.UAU.DAL.UAUADODBUtil.PreencherComRecordset(retDb, rs1)
                     ret.Tables.Add(retDb.Copy)
                     ret.Tables(1).TableName = "parcelasrecebidas"
                 End If
