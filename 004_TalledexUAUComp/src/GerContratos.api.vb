@@ -13,7 +13,7 @@ Partial Public Class GerContratos
         With objContratos.Where
             .Empresa_cont.Value = empresa
             .Obra_cont.Value = obra
-            .Status_cont.Value = 1
+            .Status_cont.Value = EnumStatusContrato.StaAprovado
             .Situacao_cont.Value = EnumSituacaoContrato.SitAndamento
         End With
         objContratos.Query.Load("AND")
@@ -39,9 +39,7 @@ Partial Public Class GerContratos
     ''' The item of the contract, loaded by its key; RowCount is 0 when there is none.
     ''' </summary>
     Public Function ConsultarItensPorChave(ByVal contrato As Integer, ByVal empresa As Short, ByVal item As Short) As ItensContrato
-        Dim objItens As New ItensContrato
-        objItens.LoadByPrimaryKey(contrato, empresa, item)
-        Return objItens
+        Return ConsultarItensContratoPorChave(empresa, contrato, item)
     End Function
 
     ''' <summary>

@@ -175,7 +175,7 @@ Public Class GerGissOnline
         ElseIf TypeOf campo.Valor Is Decimal OrElse TypeOf campo.Valor Is Double Then
             valor = arquivo.formataValorNumerico(CDbl(campo.Valor), campo.Tamanho, 2).TrimStart("0"c).PadLeft(1, "0"c)
         ElseIf campo.Tipo = LayoutRegistro.TipoCampo.Numerico Then
-            valor = SomenteNumeros(CStr(campo.Valor))
+            valor = Utilitarios.NFUtilitarios.SomenteNumeros(CStr(campo.Valor))
         Else
             valor = CStr(campo.Valor).Trim().Replace(Separador, " ")
         End If
@@ -208,7 +208,7 @@ Public Class GerGissOnline
             .CnpjCpf.Valor = Texto(notas.GetColumn("CNPJ"))
             .InscricaoMunicipal.Valor = Texto(notas.GetColumn("InscMunicipal"))
             .InscricaoEstadual.Valor = Texto(notas.GetColumn("InscEstadual"))
-            .Isento.Valor = IIf(SomenteNumeros(Texto(notas.GetColumn("InscEstadual"))) = "", "S", "N")
+            .Isento.Valor = IIf(Utilitarios.NFUtilitarios.SomenteNumeros(Texto(notas.GetColumn("InscEstadual"))) = "", "S", "N")
             .TipoLogradouro.Valor = Texto(notas.GetColumn("TipoEndereco"))
             .Logradouro.Valor = Texto(notas.GetColumn("Endereco"))
             .ComplementoLogradouro.Valor = Texto(notas.GetColumn("Complemento"))
@@ -324,10 +324,6 @@ Public Class GerGissOnline
     Private Shared Function Texto(valor As Object) As String
         If valor Is Nothing OrElse IsDBNull(valor) Then Return ""
         Return CStr(valor)
-    End Function
-
-    Private Shared Function SomenteNumeros(valor As String) As String
-        Return New String(valor.Where(Function(c) Char.IsDigit(c)).ToArray())
     End Function
 
     Protected Overridable Sub Dispose(disposing As Boolean)
