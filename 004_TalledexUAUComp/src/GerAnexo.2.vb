@@ -523,7 +523,6 @@ Partial Public Class GerAnexo
             'CAMINHO DEFINIDO PELO USUÁRIO NOS PARÂMETROS (ConfGeral,wcaminhofoto)
             Dim gerConf As New GerConfiguracoesUAU
             'Adapter com os arquivos do anexo
-            Dim oleDBAdapterArquivo As New Data.OleDb.OleDbDataAdapter
             Dim datasetArquivo As New DataSet()
             Dim CaminhoAnexo As String = String.Empty
             Dim CaminhoArquivoCompleto As String = String.Empty

@@ -584,7 +584,6 @@ Partial Public Class GerAnexo
             itensExcluidos = If(itensExcluidos, New List(Of String))
             itensFalha = If(itensFalha, New List(Of String))
 
-            Dim dat As New OleDbDataAdapter
             Dim ds As New DataSet
             Dim appArquivoVinculado As ArquivoVinculado
             If String.IsNullOrEmpty(nomesArquivos) Then

@@ -1334,7 +1334,6 @@ Public Class GerConsultaGeral
     Private Function RetornaDataSet(ByVal rsDados As Recordset, ByVal strNomeTabela As String) As DataSet
 
         Try
-            Dim DtAdapter As New Data.OleDb.OleDbDataAdapter
             Dim DtSet As New DataSet
             'Preenche dataset 
             Global.Talledex.UAU.DAL.UAUADODBUtil.PreencherComRecordset(DtSet, rsDados, strNomeTabela)

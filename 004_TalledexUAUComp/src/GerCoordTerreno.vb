@@ -86,7 +86,6 @@ Public Class GerCoordTerreno
         Try
             Dim dtListaCoordenadas As New DataTable
             Dim dtsListaCoordenadas As New DataSet
-            Dim daListaCoordendas As New OleDb.OleDbDataAdapter
             Dim balancoPreExiste As Boolean = False
 
             Global.Talledex.UAU.DAL.UAUADODBUtil.PreencherComRecordset(dtsListaCoordenadas, ConsultarCoordenadas(CodigoTerreno).DefaultView, "CoordenadasTerreno")

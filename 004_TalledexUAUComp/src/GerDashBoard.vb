@@ -608,11 +608,9 @@ Public Class GerDashBoard
         Dim rst As New UAUADODB.Recordset
         Dim sql As New SqlClientEntity
         Dim ds As DataSet
-        Dim da As OleDb.OleDbDataAdapter
 
         Try
             rst = sql.LoadSqlRecordset(query)
-            da = New OleDb.OleDbDataAdapter
             ds = New DataSet
             Global.Talledex.UAU.DAL.UAUADODBUtil.PreencherComRecordset(ds, rst, "dashboard")
             Return ds

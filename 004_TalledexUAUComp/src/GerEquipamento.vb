@@ -556,7 +556,6 @@ Public Function DesfazerVinculoTipoCombustivelCombEquipamentoAtravesCodigoEquipa
 
     If objCombEquipamento.RowCount > 0 Then
       Dim dataSet As New DataSet()
-      Dim dtAdapter As New OleDb.OleDbDataAdapter()
       Dim codigoTipoCombustivel As String
 
       ' This OleDbDataAdapter.Fill overload copies the ADO recordset behind DefaultView into a
@@ -596,7 +595,6 @@ End Sub
 Public Sub VincularOuDesvincularTipoCombustivelAoEquipamento(ByVal codigoEquipamento As Integer, ByVal listaInfoTipoCombustivel As List(Of TipoCombustivelInfo))
   Try
     Dim dataSet As New DataSet()
-    Dim dtAdapter As New OleDb.OleDbDataAdapter()
     Dim listaInfoCombEquipamentoAInserir As New List(Of CombEquipamentoInfo)
     Dim listaInfoCombEquipamentoAExcluir As New List(Of CombEquipamentoInfo)
 

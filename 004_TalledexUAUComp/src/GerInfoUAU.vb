@@ -72,7 +72,6 @@ Public Class GerInfoUAU
             linhaAtual = 1
 
             Dim dt As New DataTable
-            Dim da As New OleDb.OleDbDataAdapter
             ' OleDbDataAdapter.Fill accepts an ADO recordset, here the loaded blocked rows.
             ' They are read once and reused for every address.
             Global.Talledex.UAU.DAL.UAUADODBUtil.PreencherComRecordset(dt, EmailsBloqueados.DefaultView)
@@ -244,7 +243,6 @@ Public Class GerInfoUAU
             Dim rsRetorno As UAUADODB.Recordset = New UAUADODB.Recordset
             Dim dt As New DataTable
             Dim nomeTabelas As New Repositorio.InfoUAUConsultaGeral
-            Dim da As New System.Data.OleDb.OleDbDataAdapter
 
             rsRetorno = ConsultarAgendamentos()
             Global.Talledex.UAU.DAL.UAUADODBUtil.PreencherComRecordset(dt, rsRetorno)
@@ -433,7 +431,6 @@ Public Class GerInfoUAU
             Dim InfoUAUParametro As New InfoUAUParametro
             Dim RecordSetConsulta As New UAUADODB.Recordset
             Dim RecordSetResultado As DataSet = New DataSet
-            Dim DataAdapter As OleDb.OleDbDataAdapter = New OleDb.OleDbDataAdapter
             Dim RazaoDecimal As String
             Dim arrParametros As IParametroGeralInfo()
             Dim ClausulaSQL As String

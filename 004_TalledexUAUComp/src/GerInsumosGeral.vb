@@ -611,7 +611,6 @@ Public Class GerInsumosGeral
             Dim mGerManut As New GerManutencaoPat
             Dim mTabela As New DataTable
             Dim mDataSet As New DataSet
-            Dim mAdapter As New OleDb.OleDbDataAdapter
 
             Dim mCodInsumos As String = String.Empty
             If ItensManutencao.RowCount > 0 Then

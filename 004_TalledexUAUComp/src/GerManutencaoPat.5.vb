@@ -12,7 +12,6 @@ Partial Public Class GerManutencaoPat
     ''' </summary>
     Private Function ConverterRepItensManutEmDescAcrManutencaoInfo(ByVal RepItensManut As Repositorio.ItensManut) As List(Of Repositorio.DescAcrManutencaoInfo)
 
-        Dim da As New OleDbDataAdapter
 
         Dim ds As New DataSet
 
@@ -98,7 +97,6 @@ Partial Public Class GerManutencaoPat
     ''' </summary>
     Private Function ConverterRepItensManutEmListaInfo(ByVal RepItensManut As Repositorio.ItensManut) As List(Of Repositorio.ItensManutInfo)
 
-        Dim da As New OleDbDataAdapter
 
         Dim ds As New DataSet
 
@@ -324,7 +322,6 @@ Partial Public Class GerManutencaoPat
 
                 Dim Info As New Repositorio.DescAcrManutencaoInfo
                 Dim DescAcrManuten As Repositorio.DescAcrManutencao
-                Dim da As New OleDb.OleDbDataAdapter
                 Dim ds As New DataSet
 
                 Info.NumMnt_DescAcrMnt = NumeroManutencao
@@ -371,7 +368,6 @@ Partial Public Class GerManutencaoPat
                                                      ByVal NumeroCotacao As Integer,
                                                      ByVal NumeroSimulacao As Integer, Optional ByVal CodigoFornecedor As Integer = -1) As ResultadoExecucao
         Dim RepItensManut As New Repositorio.ItensManut
-        Dim da As New OleDb.OleDbDataAdapter
         Dim ds As New DataSet
         Dim registro As DataRow
         Dim numeroManutencao As Long

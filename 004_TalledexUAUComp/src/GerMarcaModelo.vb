@@ -21,7 +21,6 @@ Public Class GerMarcaModelo
 
         Dim rs As New UAUADODB.Recordset
         Dim ds As New DataSet
-        Dim da As New OleDb.OleDbDataAdapter
         Dim dt As DataTable
 
         Dim repPatrimonio As Repositorio.Patrimonio
@@ -170,7 +169,6 @@ Public Class GerMarcaModelo
         Dim repPen As New UAU.Repositorio.Pendencia
         Dim repCom As New UAU.Repositorio.Comentario
         Dim ds As New DataSet
-        Dim da As New OleDb.OleDbDataAdapter
         Dim listEmpresa As New List(Of Integer)
 
         Dim codEmp As Integer = 0

@@ -32,7 +32,6 @@ Partial Public Class GerPersonalizacoes
         Dim objShopping As New GerShopping
         Dim uniFatorLocalizacaoCrd As Repositorio.FatorLocalizacaoCrd = New Repositorio.FatorLocalizacaoCrd
         Dim uniObraShopping As Repositorio.ObraShopping = New Repositorio.ObraShopping
-        Dim dataAdapter As OleDbDataAdapter = New OleDbDataAdapter()
         Dim dtPersonalizacoes As New DataTable
         Dim uniUnidadeDetalhePai As Repositorio.UnidadeDetalhe = New Repositorio.UnidadeDetalhe
 

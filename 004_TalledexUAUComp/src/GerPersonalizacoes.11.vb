@@ -43,7 +43,6 @@ Partial Public Class GerPersonalizacoes
         Dim MensagemTotal As String
         Dim RepSecuritizacao As New SecuritizacaoContrato
         Dim GerSecuritizacao As New GerSecuritizacao
-        Dim oDataAdapater As New System.Data.OleDb.OleDbDataAdapter
         Dim tbProprietario As New System.Data.DataTable
         Dim RepUnidadeDetalhe As New UnidadeDetalhe
         Dim GerEmpresas As New GerEmpresas

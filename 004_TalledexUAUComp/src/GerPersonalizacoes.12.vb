@@ -23,7 +23,6 @@ Partial Public Class GerPersonalizacoes
         Dim objSecuriContrato As New UAUREPO.SecuritizacaoContrato
         Dim GerSecur As New GerSecuritizacao
         Dim strMsgErro1 As String
-        Dim objOleDataAdapter As New OleDbDataAdapter
         Dim objDataTable As New DataTable
         Dim objUnidadeDet As New UAUREPO.UnidadeDetalhe
         Dim objUnidadeProprietario As New UAUREPO.UnidadeProprietario

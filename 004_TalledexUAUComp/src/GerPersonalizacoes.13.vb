@@ -27,7 +27,6 @@ Partial Public Class GerPersonalizacoes
         Dim IGerVenda As GerVenda = New GerVenda()
         Dim dadosVenda As GerVenda.VendaPendente = New GerVenda.VendaPendente()
         Dim dadosUnidadeDetalhe = New UnidadeDetalhe()
-        Dim DtAdapter As OleDb.OleDbDataAdapter = New OleDb.OleDbDataAdapter
         Dim DttData As New DataTable
         Try
             resultado.sucesso = True

@@ -75,7 +75,6 @@ Partial Public Class GerPessoas
 
         Dim objPessoas As New Repositorio.Pessoas
         Dim objPesTel As New Repositorio.PesTel
-        Dim dadapter As New OleDb.OleDbDataAdapter
 
         Try
 

@@ -339,7 +339,6 @@ Imports Talledex.UAU.DAL
     Public Function CalcularTotalDesmembramento(ByVal CodigoTerrenoOrigem As String, ByVal UnidadeOrigem As String, Optional ByVal CodigoTerreno As String = "") As Double
         Dim repTerreno As Terreno
         Dim dsTerrenos As DataSet
-        Dim oleDbDataAdapterSelectAdaptador As OleDb.OleDbDataAdapter
         Dim dtTerrenos As DataTable
         Dim infoTerreno As TerrenoInfo
         Dim infoLegislacao As LegislacaoTerreno
@@ -352,7 +351,6 @@ Imports Talledex.UAU.DAL
         Try
             repTerreno = New Terreno
             dsTerrenos = New DataSet
-            oleDbDataAdapterSelectAdaptador = New OleDb.OleDbDataAdapter
             Global.Talledex.UAU.DAL.UAUADODBUtil.PreencherComRecordset(dsTerrenos, Me.ConsultarTerrenoDesmembrado(CodigoTerrenoOrigem).DefaultView, "Terreno")
             dtTerrenos = dsTerrenos.Tables(0)
             If dtTerrenos.Rows.Count > 0 Then
@@ -1808,7 +1806,6 @@ Imports Talledex.UAU.DAL
     Private Function ValidarDesmembramentoDoTerrenoPorUnidadeMedida(ByVal terrenoInfo As TerrenoInfo) As ResultadoExecucao
         Dim repTerreno As Terreno
         Dim dsTerrenos As DataSet
-        Dim oleDbDataAdapterSelectAdaptador As OleDb.OleDbDataAdapter
         Dim dtTerrenos As DataTable
         Dim resultadoExec As ResultadoExecucao
         Dim infoTerreno As TerrenoInfo
@@ -1823,7 +1820,6 @@ Imports Talledex.UAU.DAL
         Try
             repTerreno = New Terreno
             dsTerrenos = New DataSet
-            oleDbDataAdapterSelectAdaptador = New OleDb.OleDbDataAdapter
             resultadoExec = New ResultadoExecucao
             resultadoExec.Sucesso = True
             convertAreaUnid = 0

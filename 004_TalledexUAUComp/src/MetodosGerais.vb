@@ -85,7 +85,6 @@ Public Class MetodosGerais
     ''' <param name="rsDados">Recordset a ser convertido</param>
     ''' <returns>DataTable</returns>
     Public Shared Function RetornaDataTable(ByVal rsDados As UAUADODB.Recordset) As DataTable
-        Dim da As OleDbDataAdapter = New OleDbDataAdapter()
         Dim dt As DataTable = New DataTable()
 
         Global.Talledex.UAU.DAL.UAUADODBUtil.PreencherComRecordset(dt, rsDados)
@@ -100,7 +99,6 @@ Public Class MetodosGerais
     ''' <param name="strNomeTabela">Nome da tabela a ser atribuida</param>
     ''' <returns>DataTable</returns>
     Public Shared Function RetornaDataTable(ByVal rsDados As UAUADODB.Recordset, ByVal strNomeTabela As String) As DataTable
-        Dim da As OleDbDataAdapter = New OleDbDataAdapter()
         Dim dt As DataTable = New DataTable(strNomeTabela)
 
         Global.Talledex.UAU.DAL.UAUADODBUtil.PreencherComRecordset(dt, rsDados)
@@ -114,7 +112,6 @@ Public Class MetodosGerais
     ''' <param name="rsDados">Recordset a ser convertido</param>
     ''' <param name="table">DataTable onde ele será preenchido</param>
     Public Shared Sub RetornaFillDataTable(ByVal rsDados As UAUADODB.Recordset, ByRef table As DataTable)
-        Dim da As OleDbDataAdapter = New OleDbDataAdapter()
 
         Global.Talledex.UAU.DAL.UAUADODBUtil.PreencherComRecordset(table, rsDados)
     End Sub
@@ -655,7 +652,6 @@ Public Class MetodosGerais
     ''' <param name="adorsDados">Recordset a ser convertido</param>
     ''' <returns>DataSet</returns>
     Public Shared Function RetornaDataSet(ByVal adorsDados As UAUADODB.Recordset) As DataSet
-        Dim da As OleDbDataAdapter = New OleDbDataAdapter()
         Dim ds As DataSet = New DataSet
 
         ' The table is always named "MyTable".
@@ -702,7 +698,6 @@ Public Class MetodosGerais
     ''' <returns>DataSet</returns>
     Public Shared Function RetornaDataSet(ByVal rsDados As UAUADODB.Recordset, ByVal strNomeTabela As String) As DataSet
 
-        Dim da As OleDbDataAdapter = New OleDbDataAdapter()
         Dim ds As DataSet = New DataSet
 
         Global.Talledex.UAU.DAL.UAUADODBUtil.PreencherComRecordset(ds, rsDados, strNomeTabela)
@@ -1697,7 +1692,6 @@ Public Class MetodosGerais
     Public Shared Function ConverterRecordSetToDataSet(Rs As Object) As DataSet
         Dim ds As New DataSet()
         Dim dt As New DataTable
-        Dim da As OleDbDataAdapter = New OleDbDataAdapter
         Global.Talledex.UAU.DAL.UAUADODBUtil.PreencherComRecordset(dt, Rs)
         ' The unnamed table receives the DataSet's default name, "Table1".
         ds.Tables.Add(dt)

@@ -86,7 +86,6 @@ Public Class CalcularParcelasDataFlow
     Public Async Function ProdutorCarregarParcelas(ByVal Buffer As ITargetBlock(Of DataTable)) As Task
         Dim dt As DataTable
         Dim rst As UAUADODB.Recordset
-        Dim AdoOledb As New OleDb.OleDbDataAdapter
         Dim Ds As New DataSet
         Dim Sql As New StringBuilder
         Dim Hora As DateTime

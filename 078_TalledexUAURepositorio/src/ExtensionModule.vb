@@ -23,7 +23,6 @@ Public Module ExtensionModule
         Dim type = resultList.GetType().GetGenericArguments()(0)
 
         ' Instancia o adaptador que irá preencher a dataTable
-        Dim da As New OleDbDataAdapter
         Dim table As New DataTable
 
         ' Instancia uma tabela temporária com os índices como chave
@@ -121,7 +120,6 @@ Public Module ExtensionModule
     Public Function ToDictionary(Of TKey, TValue)(repositorio As IListable, keyName As String, valueName As String) As Dictionary(Of TKey, TValue)
         Try
             Dim retorno As New Dictionary(Of TKey, TValue)
-            Dim da As New OleDbDataAdapter
             Dim table As New DataTable
             Dim temp As New SortedDictionary(Of Integer, Object)
             With repositorio
@@ -174,7 +172,6 @@ Public Module ExtensionModule
         Dim retorno As Object = Activator.CreateInstance(type)
 
         ' Instancia o adaptador que irá preencher a dataTable
-        Dim da As New OleDbDataAdapter
         Dim table As New DataTable
 
         With repositorio

@@ -124,11 +124,9 @@ Namespace Gerenciadores
             Dim boletoNovo As New ObjetosDeNegocio.Boleto.Boleto
             Dim listaDeBoletos As New List(Of ObjetosDeNegocio.Boleto.Boleto)
             Try
-                Dim parcelasBoletoAdapter As System.Data.OleDb.OleDbDataAdapter
                 Dim dadosDosBoletos As Data.DataSet
                 Dim tradutora As New Utilitarios.Tradutora
 
-                parcelasBoletoAdapter = New System.Data.OleDb.OleDbDataAdapter
                 dadosDosBoletos = New Data.DataSet
 
 

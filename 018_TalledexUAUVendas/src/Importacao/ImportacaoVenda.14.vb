@@ -67,7 +67,6 @@ Namespace Importacao
         End Function
 
         Private Function ConverterRecordSetParaDataTable(ByVal objRS As UAUADODB.Recordset) As DataTable
-            Dim objDataAdapter As New OleDbDataAdapter
             Dim objDataTable As New DataTable
 
             ' This OleDbDataAdapter.Fill overload copies the rows of an ADODB recordset into the

@@ -129,10 +129,8 @@ Public Class Funcoes
 
 	Public Shared Function RetornaDataSet(ByVal rsDados As Recordset, ByVal strNomeTabela As String) As DataSet
 
-		Dim daAdaptador As System.Data.OleDb.OleDbDataAdapter
 		Dim dsResultado As DataSet
 
-		daAdaptador = New System.Data.OleDb.OleDbDataAdapter
 
 		dsResultado = New DataSet
 

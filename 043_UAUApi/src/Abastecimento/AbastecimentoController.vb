@@ -45,7 +45,6 @@ Namespace Abastecimento
             Try
 
                 Dim appServiceAbastecimento As New Talledex.UAU.Comp.GerAbastecimento
-                Dim daAbastecimento As New OleDb.OleDbDataAdapter
                 Dim dsAbastecimento As New DataSet
 
                 Global.Talledex.UAU.DAL.UAUADODBUtil.PreencherComRecordset(dsAbastecimento, appServiceAbastecimento.ConsultarAbastecimentoEquipamentoPorCodigoEquipamentoESequencia(request.codigo_equipamento, request.numero_sequencia).DefaultView, "Abastecimento")
@@ -86,7 +85,6 @@ Namespace Abastecimento
             Try
 
                 Dim appServiceAbastecimento As New Talledex.UAU.Comp.GerAbastecimento
-                Dim daAbastecimento As New OleDb.OleDbDataAdapter
                 Dim dsAbastecimento As New DataSet
 
                 Global.Talledex.UAU.DAL.UAUADODBUtil.PreencherComRecordset(dsAbastecimento, appServiceAbastecimento.ConsultarAbastecimentoEquipamentoPorCodigoEquipamentoEPeriodo(request.codigo_equipamento, request.periodo_de, request.periodo_ate).DefaultView, "Abastecimento")

@@ -880,7 +880,6 @@ Public Class AcompContratosController
     Private Function RecordsetToDataSet(ByVal Rs As Object) As DataSet
         RecordsetToDataSet = New DataSet
         Dim Dt As New DataTable
-        Dim da As New System.Data.OleDb.OleDbDataAdapter
         Global.Talledex.UAU.DAL.UAUADODBUtil.PreencherComRecordset(Dt, Rs)
         RecordsetToDataSet.Tables.Add(Dt)
     End Function

@@ -180,7 +180,6 @@ Namespace Anexo
             Try
                 Dim ger As New GerAnexo
 
-                Dim oleDbDataAdapter1 As New OleDb.OleDbDataAdapter()
                 Dim grid As New DataSet
 
                 Global.Talledex.UAU.DAL.UAUADODBUtil.PreencherComRecordset(grid, ger.ConsultarArquivoPorIdentificador(request.identificador, "").DefaultView, "ArquivoVinculado")

@@ -17,7 +17,6 @@ Namespace CategoriaEquipamento
             Try
                 Dim objInfo As New GerCategoriaEquipamento
                 Dim Ds As New DataSet
-                Dim dba As New OleDbDataAdapter
                 Global.Talledex.UAU.DAL.UAUADODBUtil.PreencherComRecordset(Ds, DirectCast(objInfo.ConsultarDadosPorChave(request.codigo), BusinessEntity).DefaultView, "CategoriaEquipamento")
                 Return Utilitarios.RetornaDataSetJson(Ds)
             Catch ex As Exception
@@ -31,7 +30,6 @@ Namespace CategoriaEquipamento
             Try
                 Dim objInfo As New GerCategoriaEquipamento
                 Dim Ds As New DataSet
-                Dim dba As New OleDbDataAdapter
                 Global.Talledex.UAU.DAL.UAUADODBUtil.PreencherComRecordset(Ds, DirectCast(objInfo.ConsultarTodosDados(), BusinessEntity).DefaultView, "CategoriaEquipamento")
                 Return Utilitarios.RetornaDataSetJson(Ds)
             Catch ex As Exception
@@ -45,7 +43,6 @@ Namespace CategoriaEquipamento
             Try
                 Dim objInfo As New GerCategoriaEquipamento
                 Dim Ds As New DataSet
-                Dim dba As New OleDbDataAdapter
                 Global.Talledex.UAU.DAL.UAUADODBUtil.PreencherComRecordset(Ds, DirectCast(objInfo.ConsultarDadosPorDescricao(request.descricao), BusinessEntity).DefaultView, "CategoriaEquipamento")
                 Return Utilitarios.RetornaDataSetJson(Ds)
             Catch ex As Exception

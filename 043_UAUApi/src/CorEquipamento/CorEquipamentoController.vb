@@ -27,7 +27,6 @@ Namespace CorEquipamento
             Try
                 Dim obj_cor_equipamento As New Talledex.UAU.Comp.GerCorEquipamento
                 Dim oDs As New DataSet
-                Dim adapter As New OleDbDataAdapter
 
                 Global.Talledex.UAU.DAL.UAUADODBUtil.PreencherComRecordset(oDs, obj_cor_equipamento.ConsultarDadosPorChave(request.codigo).DefaultView, "CorEquipamento")
                 Return Utilitarios.RetornaDataSetJson(oDs)
@@ -46,7 +45,6 @@ Namespace CorEquipamento
             Try
                 Dim obj_cor_equipamento As New Talledex.UAU.Comp.GerCorEquipamento
                 Dim oDs As New DataSet
-                Dim adapter As New OleDbDataAdapter
 
                 Global.Talledex.UAU.DAL.UAUADODBUtil.PreencherComRecordset(oDs, obj_cor_equipamento.ConsultarTodosDados.DefaultView, "CorEquipamento")
                 Return Utilitarios.RetornaDataSetJson(oDs)
@@ -64,7 +62,6 @@ Namespace CorEquipamento
             Try
                 Dim obj_cor_equipamento As New Talledex.UAU.Comp.GerCorEquipamento
                 Dim oDs As New DataSet
-                Dim adapter As New OleDbDataAdapter
 
                 Global.Talledex.UAU.DAL.UAUADODBUtil.PreencherComRecordset(oDs, obj_cor_equipamento.ConsultarDadosPorDescricao(request.descricao).DefaultView, "CorEquipamento")
                 Return Utilitarios.RetornaDataSetJson(oDs)

@@ -14,7 +14,6 @@ Namespace DiarioEquipamento
             Try
                 Dim bus As New Talledex.UAU.Comp.GerDiarioEquipamento
                 Dim dt As New DataSet
-                Dim da As New OleDb.OleDbDataAdapter
 
                 Global.Talledex.UAU.DAL.UAUADODBUtil.PreencherComRecordset(dt, bus.ConsultarDadosPorCodigoESequencia(request.codigo, request.numero_sequencia).DefaultView, "DiarioEquipamento")
 
@@ -30,7 +29,6 @@ Namespace DiarioEquipamento
 
             Try
                 Dim bus As New Talledex.UAU.Comp.GerDiarioEquipamento
-                Dim da As New OleDb.OleDbDataAdapter
                 Dim dt As New DataSet
 
                 Global.Talledex.UAU.DAL.UAUADODBUtil.PreencherComRecordset(dt, bus.ConsultarDadosPorCodigoEPeriodo(request.codigo, request.periodo_de, request.periodo_ate, request.operador).DefaultView, "DiarioEquipamento")

@@ -282,7 +282,6 @@ Namespace Pessoas
 
                 Dim ds As New DataSet
 
-                Dim da As New OleDbDataAdapter()
 
                 ' The Fill overload taking a DataSet, an Object and a table name reads from an ADO
                 ' Recordset or Record, so ConsultarPesFisComSalario has to return one. That is

@@ -28,9 +28,7 @@ Namespace Prospect
             objTel = New Talledex.UAU.Repositorio.ProspectTel
             objTel = objBus.ConsultarTelefonePorProspect(num_prosp)
             Dim ds As DataSet
-            Dim da As OleDb.OleDbDataAdapter
             ds = New DataSet
-            da = New OleDb.OleDbDataAdapter
             Global.Talledex.UAU.DAL.UAUADODBUtil.PreencherComRecordset(ds, objTel.DefaultView, "ProspectTel")
             Return ds
          Catch ex As Exception
@@ -57,9 +55,7 @@ Namespace Prospect
             objPes = New Talledex.UAU.Repositorio.Pessoas
             objPes = objBus.ConsultarPessoasPorTelefone(request.telefone, request.d_d_d, request.valida_pessoa_prosp)
             Dim ds As DataSet
-            Dim da As OleDb.OleDbDataAdapter
             ds = New DataSet
-            da = New OleDb.OleDbDataAdapter
             Global.Talledex.UAU.DAL.UAUADODBUtil.PreencherComRecordset(ds, objPes.DefaultView, "Pessoas")
             Return Utilitarios.RetornaDataSetJson(ds)
          Catch ex As Exception
@@ -79,9 +75,7 @@ Namespace Prospect
             objTel = New Talledex.UAU.Repositorio.PesTel
             objTel = objBus.ConsultarTelefonePesPorChave(request.cod_pes)
             Dim ds As DataSet
-            Dim da As OleDb.OleDbDataAdapter
             ds = New DataSet
-            da = New OleDb.OleDbDataAdapter
             Global.Talledex.UAU.DAL.UAUADODBUtil.PreencherComRecordset(ds, objPes.DefaultView, "Pessoas")
             Global.Talledex.UAU.DAL.UAUADODBUtil.PreencherComRecordset(ds, objTel.DefaultView, "PesTel")
             Return Utilitarios.RetornaDataSetJson(ds)
@@ -100,9 +94,7 @@ Namespace Prospect
             objPes = New Talledex.UAU.Repositorio.Pessoas
             objPes = objBus.ConsultarPessoasPorProspect(request.nome_pes, request.tipo_pes, request.num_prosp)
             Dim ds As DataSet
-            Dim da As OleDb.OleDbDataAdapter
             ds = New DataSet
-            da = New OleDb.OleDbDataAdapter
             Global.Talledex.UAU.DAL.UAUADODBUtil.PreencherComRecordset(ds, objPes.DefaultView, "Pessoas")
             Return Utilitarios.RetornaDataSetJson(ds)
          Catch ex As Exception
@@ -152,9 +144,7 @@ Namespace Prospect
             objHie = New Talledex.UAU.Repositorio.HierarquiaIntegrante
             objHie = objBus.ConsultarHierarquiaIntegrantePorCodigoPes(request.cod_pes, request.sub_hierarquia, request.cod_hrq)
             Dim ds As DataSet
-            Dim da As OleDb.OleDbDataAdapter
             ds = New DataSet
-            da = New OleDb.OleDbDataAdapter
             Global.Talledex.UAU.DAL.UAUADODBUtil.PreencherComRecordset(ds, objHie.DefaultView, "HierarquiaIntegrante")
             Return Utilitarios.RetornaDataSetJson(ds)
          Catch ex As Exception
@@ -171,9 +161,7 @@ Namespace Prospect
             objHie = New Talledex.UAU.Repositorio.Hierarquia
             objHie = objBus.ConsultarHierarquiaPorCodigoPes(request.cod_pes)
             Dim ds As DataSet
-            Dim da As OleDb.OleDbDataAdapter
             ds = New DataSet
-            da = New OleDb.OleDbDataAdapter
             Global.Talledex.UAU.DAL.UAUADODBUtil.PreencherComRecordset(ds, objHie.DefaultView, "Hierarquia")
             Return Utilitarios.RetornaDataSetJson(ds)
          Catch ex As Exception
@@ -201,9 +189,7 @@ Namespace Prospect
             objHie = New Talledex.UAU.Repositorio.HierarquiaIntegrante
             objHie = objBus.ConsultarHierarquiaIntegrantePorNivelEstrutura(request.cod_hierarquia, request.cod_cargo, request.codusuariopes_super)
             Dim ds As DataSet
-            Dim da As OleDb.OleDbDataAdapter
             ds = New DataSet
-            da = New OleDb.OleDbDataAdapter
             Global.Talledex.UAU.DAL.UAUADODBUtil.PreencherComRecordset(ds, objHie.DefaultView, "HierarquiaIntegrante")
             Return Utilitarios.RetornaDataSetJson(ds)
          Catch ex As Exception
@@ -222,9 +208,7 @@ Namespace Prospect
             objOrg = New Talledex.UAU.Repositorio.CanalComunicacao
             objOrg = objBus.ConsultarCanalDeComunicacao()
             Dim ds As DataSet
-            Dim da As OleDb.OleDbDataAdapter
             ds = New DataSet
-            da = New OleDb.OleDbDataAdapter
             Global.Talledex.UAU.DAL.UAUADODBUtil.PreencherComRecordset(ds, objOrg.DefaultView, "CanalDeComunicacao")
             Return Utilitarios.RetornaDataSetJson(ds)
 

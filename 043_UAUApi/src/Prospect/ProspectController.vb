@@ -24,7 +24,6 @@ Namespace Prospect
                 Dim prosp As New Repositorio.Prospect
                 prosp = GerProspect.ConsultarProspectPorChave(request.cod_prospect)
                 Dim ds As New DataSet
-                Dim da As New System.Data.OleDb.OleDbDataAdapter
                 Global.Talledex.UAU.DAL.UAUADODBUtil.PreencherComRecordset(ds, prosp.DefaultView, "Prospect")
                 Dim json = ds.RetornaDataSetJson
                 Return json
@@ -38,7 +37,6 @@ Namespace Prospect
             Try
                 Dim GerProspect As New GerProspect
                 Dim ds As New DataSet
-                Dim da As New System.Data.OleDb.OleDbDataAdapter
                 Global.Talledex.UAU.DAL.UAUADODBUtil.PreencherComRecordset(ds, GerProspect.ConsultarProspect(request.enum_opcao, request.codigo_prospect, request.enum_visao, request.permissao, False, False), "Prospect")
                 Dim json = ds.RetornaDataSetJson
                 Return json
@@ -57,7 +55,6 @@ Namespace Prospect
                 telefones = GerProspect.ConsultarTelefonePorProspect(request.num_prosp)
 
                 Dim ds As New DataSet
-                Dim da As New System.Data.OleDb.OleDbDataAdapter
                 Global.Talledex.UAU.DAL.UAUADODBUtil.PreencherComRecordset(ds, prosp.DefaultView, "Prospect")
                 Global.Talledex.UAU.DAL.UAUADODBUtil.PreencherComRecordset(ds, telefones.DefaultView, "ProspectTel")
 
@@ -76,7 +73,6 @@ Namespace Prospect
                 Dim enderecoPri As Repositorio.ProspectEndereco
                 Dim enderecoCob As Repositorio.ProspectEndereco
                 Dim ds As New DataSet
-                Dim da As New System.Data.OleDb.OleDbDataAdapter
 
 
                 enderecoPri = New Repositorio.ProspectEndereco
@@ -331,7 +327,6 @@ Namespace Prospect
                 Dim hist_respons As New Repositorio.ProspectHistoricoRespons
                 hist_respons = GerProspect.ConsultarHistoricoResponsPorProspect(request.num_prosp, request.codpes_respons, False)
                 Dim ds As New DataSet
-                Dim da As New System.Data.OleDb.OleDbDataAdapter
                 Global.Talledex.UAU.DAL.UAUADODBUtil.PreencherComRecordset(ds, hist_respons.DefaultView, "ProspectHistoricoRespons")
                 Dim json = ds.RetornaDataSetJson
                 Return json

@@ -100,7 +100,6 @@ Namespace Questionario
                 Dim dt As New System.Data.DataTable
 
                 dt.TableName = "QuestionarioPocket"
-                Dim dap As New System.Data.OleDb.OleDbDataAdapter
                 Global.Talledex.UAU.DAL.UAUADODBUtil.PreencherComRecordset(dt, repQuestionario.DefaultView)
                 ds.Tables.Add(dt)
 
@@ -310,7 +309,6 @@ Namespace Questionario
             Dim gerQuestionario As New Talledex.UAU.Comp.GerQuestionario
             Dim repRespostas As New Talledex.UAU.Repositorio.RespostasQuest
             Dim dt As New System.Data.DataTable
-            Dim dap As New System.Data.OleDb.OleDbDataAdapter
             Try
                 repRespostas = gerQuestionario.ConsultarRespostasPorQuestionario(request.num_form, request.identificador)
                 Global.Talledex.UAU.DAL.UAUADODBUtil.PreencherComRecordset(dt, repRespostas.DefaultView)

@@ -42,7 +42,6 @@ Public Class TerrenoController
             Dim gerTerreno As New Talledex.UAU.Comp.GerTerreno
             Dim ofertaTerrenoRegistro As Repositorio.OfertaTerreno = gerTerreno.ConsultarPropostaPorChave(request.codigo_terreno, request.numero_proposta)
             Dim ds As New DataSet
-            Dim da As New System.Data.OleDb.OleDbDataAdapter
             Global.Talledex.UAU.DAL.UAUADODBUtil.PreencherComRecordset(ds, ofertaTerrenoRegistro.DefaultView, "OfertaTerreno")
             Return Utilitarios.RetornaDataSetJson(ds)
         Catch ex As Exception
@@ -86,7 +85,6 @@ Public Class TerrenoController
             Dim terrenosDesmembradosRegistro As Repositorio.Terreno
             terrenosDesmembradosRegistro = gerTerreno.ConsultarTerrenoDesmembrado(request.codigoterreno_orig)
             Dim ds As New DataSet
-            Dim da As New System.Data.OleDb.OleDbDataAdapter
             Global.Talledex.UAU.DAL.UAUADODBUtil.PreencherComRecordset(ds, terrenosDesmembradosRegistro.DefaultView, "Terreno")
             Return Utilitarios.RetornaDataSetJson(ds)
         Catch ex As Exception
@@ -101,7 +99,6 @@ Public Class TerrenoController
             Dim coordenadasRegistro As Repositorio.CoordenadasTerreno
             coordenadasRegistro = gerCoordenadasTerreno.ConsultarCoordenadas(request.codigo_terreno)
             Dim ds As New DataSet
-            Dim da As New System.Data.OleDb.OleDbDataAdapter
             Global.Talledex.UAU.DAL.UAUADODBUtil.PreencherComRecordset(ds, coordenadasRegistro.DefaultView, "CoordenadasTerreno")
             Return Utilitarios.RetornaDataSetJson(ds)
         Catch ex As Exception
@@ -116,7 +113,6 @@ Public Class TerrenoController
             Dim terrenoRegistro As Repositorio.ArquivoVinculado
             terrenoRegistro = gerTerreno.ConsultarArquivosVinculadosAoTerrenoPorCodigoTerr(request.codigo_terreno)
             Dim ds As New DataSet
-            Dim da As New System.Data.OleDb.OleDbDataAdapter
             Global.Talledex.UAU.DAL.UAUADODBUtil.PreencherComRecordset(ds, terrenoRegistro.DefaultView, "Terreno")
             Return Utilitarios.RetornaDataSetJson(ds)
         Catch ex As Exception
@@ -146,7 +142,6 @@ Public Class TerrenoController
             Dim terrenoRegistro As Repositorio.Terreno
             terrenoRegistro = gerTerreno.ConsultarTerrenoPorCodigoAgenciador(request.codigo_agenciador)
             Dim ds As New DataSet
-            Dim da As New System.Data.OleDb.OleDbDataAdapter
             Global.Talledex.UAU.DAL.UAUADODBUtil.PreencherComRecordset(ds, terrenoRegistro.DefaultView, "Terreno")
             Return Utilitarios.RetornaDataSetJson(ds)
         Catch ex As Exception
@@ -178,7 +173,6 @@ Public Class TerrenoController
             Dim terrenoRegistro As Repositorio.Terreno
             terrenoRegistro = gerTerreno.ConsultarTerrenoPorChave(request.codigo_terreno)
             Dim ds As New DataSet
-            Dim da As New System.Data.OleDb.OleDbDataAdapter
             Global.Talledex.UAU.DAL.UAUADODBUtil.PreencherComRecordset(ds, terrenoRegistro.DefaultView, "Terreno")
             Return Utilitarios.RetornaDataSetJson(ds)
         Catch ex As Exception
@@ -193,7 +187,6 @@ Public Class TerrenoController
             Dim terrenoRegistro As Repositorio.OfertaTerreno
             terrenoRegistro = gerTerreno.ConsultarPropostaDoTerreno(request.codigo_terreno)
             Dim ds As New DataSet
-            Dim da As New System.Data.OleDb.OleDbDataAdapter
             Global.Talledex.UAU.DAL.UAUADODBUtil.PreencherComRecordset(ds, terrenoRegistro.DefaultView, "Terreno")
             Return Utilitarios.RetornaDataSetJson(ds)
         Catch ex As Exception

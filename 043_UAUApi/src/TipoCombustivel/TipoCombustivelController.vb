@@ -28,7 +28,6 @@ Public Class TipoCombustivelController
             Dim tipoCombustivel As GerTipoCombustivel = New GerTipoCombustivel()
 
             Dim retorno As New DataSet
-            Dim adapterPadrao As New OleDbDataAdapter
 
             Global.Talledex.UAU.DAL.UAUADODBUtil.PreencherComRecordset(retorno, tipoCombustivel.ConsultarTiposCombustiveisPorDescricao(request.descricao).DefaultView, "TipoCombustivel")
 
@@ -46,7 +45,6 @@ Public Class TipoCombustivelController
             Dim tipoCombustivel As GerTipoCombustivel = New GerTipoCombustivel()
 
             Dim retorno As New DataSet
-            Dim adapterPadrao As New OleDbDataAdapter
 
             Global.Talledex.UAU.DAL.UAUADODBUtil.PreencherComRecordset(retorno, tipoCombustivel.ConsultarTodosTiposCombustiveis.DefaultView, "TipoCombustivel")
 
@@ -64,7 +62,6 @@ Public Class TipoCombustivelController
             Dim tipoCombustivel As GerTipoCombustivel = New GerTipoCombustivel()
 
             Dim retorno As New DataSet
-            Dim adapterPadrao As New OleDbDataAdapter
 
             Global.Talledex.UAU.DAL.UAUADODBUtil.PreencherComRecordset(retorno, tipoCombustivel.ConsultarTipoCombustivelPorChave(request.codigotipo_comb).DefaultView, "TipoCombustivel")
 

@@ -25,7 +25,6 @@ Public Class UnidadeController
             Dim Unidade As GerUnidade = New GerUnidade()
             Dim Dataset As DataSet = New DataSet()
 
-            Dim Adapter As OleDbDataAdapter = New OleDbDataAdapter()
             Global.Talledex.UAU.DAL.UAUADODBUtil.PreencherComRecordset(Dataset, Unidade.ConsultarTodasUnidades.DefaultView, "Unidade")
 
             Return Utilitarios.RetornaDataSetJson(Dataset)
@@ -39,7 +38,6 @@ Public Class UnidadeController
             Dim Unidade As GerUnidade = New GerUnidade()
             Dim Dataset As DataSet = New DataSet()
 
-            Dim Adapter As OleDbDataAdapter = New OleDbDataAdapter()
             Global.Talledex.UAU.DAL.UAUADODBUtil.PreencherComRecordset(Dataset, Unidade.ConsultarUnidadesPorTipoUnidade(request.tipo_unidade).DefaultView, "Unidade")
 
             Return Utilitarios.RetornaDataSetJson(Dataset)
@@ -52,7 +50,6 @@ Public Class UnidadeController
         Dim Unidade As GerUnidade = New GerUnidade()
         Dim Dataset As DataSet = New DataSet()
 
-        Dim Adapter As OleDbDataAdapter = New OleDbDataAdapter()
         Try
             If Not IsNothing(request.codigo_insumo) AndAlso request.codigo_insumo.Trim <> "" Then
 

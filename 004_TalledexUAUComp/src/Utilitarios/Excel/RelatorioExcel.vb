@@ -16,7 +16,6 @@ Public Class RelatorioExcel
 
         Try
             Dim sqlEntity As New DAL.SqlClientEntity
-            Dim adapter As New System.Data.OleDb.OleDbDataAdapter
             Dim ds As New DataSet
 
             Global.Talledex.UAU.DAL.UAUADODBUtil.PreencherComRecordset(ds, sqlEntity.LoadSqlRecordset(consultaSQL), "Planilha1")

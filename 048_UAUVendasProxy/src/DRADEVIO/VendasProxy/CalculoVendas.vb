@@ -269,7 +269,6 @@ GROUP BY Dados.CodEmp_cfg"
                 ' Removes the trailing comma added by the loop.
                 If Not String.IsNullOrEmpty(vendasStr) Then vendasStr = vendasStr.Substring(0, vendasStr.Length - 1)
 
-                Dim adapter As New OleDb.OleDbDataAdapter
                 retDb = New DataTable
                 sRet = Ambiente.VendasWorkspace.RelDemonstrativoIRPF.ConsultarValoresPagosIRPF(vendasStr, DataVisao, TiposParcelas)
                 If sRet.ToString = "erro" Then
