@@ -513,8 +513,6 @@ Namespace NovidadesVersao
 
                 End If
 
-                Dim da = New OleDbDataAdapter
-
                 If Novidades Is Nothing OrElse Novidades.RecordCount = 0 Then
 
                     ' A fresh DataTable has no columns, so a RowFilter naming columns raises an
@@ -523,12 +521,11 @@ Namespace NovidadesVersao
                     Exit Sub
                 Else
                     If DTNovidades IsNot Nothing Then
-                        ' OleDbDataAdapter.Fill appends to the rows already in the table. Clearing
+                        ' The recordset fill appends to the rows already in the table. Clearing
                         ' first stops a reload from duplicating items.
                         DTNovidades.Clear()
                     End If
-                    ' The ADO Recordset is copied into the DataTable through the OleDb adapter's
-                    ' Recordset overload.
+                    ' The ADO Recordset is copied into the DataTable.
                     Global.Talledex.UAU.DAL.UAUADODBUtil.PreencherComRecordset(DTNovidades, Novidades)
                 End If
 

@@ -29,7 +29,6 @@ Namespace Localidade
             Try
                 Dim gerLocal As New Talledex.UAU.Comp.GerLocalidade
                 Dim resultado As New Cidades
-                Dim Da1 = New OleDbDataAdapter
                 Dim Ds1 = New DataSet
 
 
@@ -67,7 +66,6 @@ Namespace Localidade
             Try
                 Dim gerLocal As New Talledex.UAU.Comp.GerLocalidade
                 Dim resultado As New CadastroUF
-                Dim Da1 = New OleDbDataAdapter
                 Dim Ds1 = New DataSet
 
                 resultado = gerLocal.ConsultarCadastroUF(request.estado)
@@ -85,7 +83,6 @@ Namespace Localidade
             Try
                 Dim gerLocal As New Talledex.UAU.Comp.GerLocalidade
                 Dim resultado As New Bairro
-                Dim Da1 = New OleDbDataAdapter
                 Dim Ds1 = New DataSet
 
                 ' The last argument is False here. ConsultarLocalidadePorCEP passes True with only
@@ -132,7 +129,6 @@ Namespace Localidade
             Try
                 Dim gerLocal As New Talledex.UAU.Comp.GerLocalidade
                 Dim resultado As New Bairro
-                Dim Da1 = New OleDbDataAdapter
                 Dim Ds1 = New DataSet
 
                 ' The second argument is always 0 here. Only request.num_cid varies.
@@ -219,7 +215,6 @@ Namespace Localidade
 
                 Dim gerLocal As New Talledex.UAU.Comp.GerLocalidade
                 Dim resultado As New Bairro
-                Dim Da1 = New OleDbDataAdapter
                 Dim Ds1 = New DataSet
                 Dim lista As New List(Of LocalidadeResponse)
                 ' Only the cleaned CEP is sent. The street, neighbourhood, city and state filters
