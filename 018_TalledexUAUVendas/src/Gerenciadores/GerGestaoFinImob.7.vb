@@ -152,7 +152,7 @@ Namespace Gerenciadores
 					If Not rst.EOF Then
 						' The status statement is only collected here. It is executed below,
 						' inside the transaction and before the DELETE.
-						sqlStatus += gerenciadorVenda.AtualizarStatusRecebAuto(CType(rst.Fields("Empresa_prc").Value, Integer), CStr(rst.Fields("Obra_prc").Value), CType(rst.Fields("NumVend_prc").Value, Integer), CType(rst.Fields("NumParc_prc").Value, Integer), CType(rst.Fields("NumParcGer_prc").Value, Integer), CType(rst.Fields("Tipo_prc").Value, String), 0, "0", 0, 0, Comp.EnumeradoresBoleto.OcorrenciaExclusaoBoleto.EXCLUSAO_POR_EXCLUSAO_DE_PARCELA, usuarioLogado, False)
+						sqlStatus += gerenciadorVenda.AtualizarStatusRecebAuto(CType(rst.Fields("Empresa_prc").Value, Integer), CStr(rst.Fields("Obra_prc").Value), CType(rst.Fields("NumVend_prc").Value, Integer), CType(rst.Fields("NumParc_prc").Value, Integer), CType(rst.Fields("NumParcGer_prc").Value, Integer), CType(rst.Fields("Tipo_prc").Value, String), 0, "0", 0, 0, Comp.EnumeradoresBoleto.OcorrenciaExclusaoBoleto.ParcelaExcluidaEmContasReceber, usuarioLogado, False)
 						Dim somaDoPrincipal As Double = CType(rst.Fields("SomaPrincipal").Value, Double)
 
 						Dim rstPlaca As Recordset = New Recordset

@@ -26,7 +26,7 @@ Partial Public Class GerRecebidasPontuacaoDesconto
 
         For Each row As DataRow In dtParcelas.Rows
 
-            parcelaCalculada = geradorVenda.RetornaValorReajustado(row, dataCalculo, dataCorrecao, antecipacao, Comp.Enumeradores.TipoContrato.LCV)
+            parcelaCalculada = geradorVenda.RetornaValorReajustado(row, dataCalculo, dataCorrecao, antecipacao, Comp.Enumeradores.TipoContrato.Venda)
 
             Dim empresa = CInt(row("Empresa_Ven"))
             Dim obra = CStr(row("Obra_Ven"))
@@ -41,7 +41,7 @@ Partial Public Class GerRecebidasPontuacaoDesconto
 
             ' All six key fields must match. First throws when a row has no matching DTO, so the
             ' list must cover every row of dtParcelas.
-            Dim dtoOriginal = listaDTOOriginal.Where(Function(dto) dto.EmpresaVenda = empresa And dto.ObraVenda = obra And dto.NumVenda = numVenda And dto.NumParc = parc And dto.NumParcGer = parcGer And dto.TipoParc = tipoPrc).First
+            Dim dtoOriginal = listaDTOOriginal.Where(Function(dto) dto.Empresa = empresa And dto.Obra = obra And dto.NumVenda = numVenda And dto.NumParc = parc And dto.NumParcGer = parcGer And dto.TipoParc = tipoPrc).First
 
             'Se os descontos da parcela foram calculados juntos, significa que eles tem a mesma campanha de desconto. 
             'Logo, a porcentagem de desconto pode ser pega de 1 campanha de desconto qualquer(no caso, a primeira)

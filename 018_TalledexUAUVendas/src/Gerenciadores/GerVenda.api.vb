@@ -248,6 +248,21 @@ Namespace Gerenciadores
             Return "(" & String.Join(" OR ", condicoes) & ")"
         End Function
 
+        ''' <summary>
+        ''' The calculation of one instalment row (a sale's: Empresa_ven/Obra_ven/Num_ven; a proposal's:
+        ''' the same columns, as BuscaParcelasProposta names them) at dataCalculo, corrected to
+        ''' dataCorrecao (valorPresente: present value); a proposal's row takes the proposal's index plan.
+        ''' </summary>
+        Public Function RetornaValorReajustado(linha As DataRow, dataCalculo As Date, dataCorrecao As Date, valorPresente As Boolean,
+                                               tipoContrato As Talledex.UAU.Comp.Enumeradores.TipoContrato) As Global.UAU.CalculoParcelas.Services.Interfaces.clsParcelaCalculada
+            Using ambiente As New Global.UAU.VendasProxy.CalculoParcela.AmbienteCalculoParcelas()
+                If tipoContrato = Talledex.UAU.Comp.Enumeradores.TipoContrato.Proposta Then
+                    ambiente.CarregarPlanoIndexadorPorProposta(CInt(linha("Num_Ven")))
+                End If
+                Return ambiente.RetornaCalculoDaParcela(linha, dataCalculo.Date, dataCorrecao.Date, valorPresente, False, False)
+            End Using
+        End Function
+
     End Class
 
 End Namespace
