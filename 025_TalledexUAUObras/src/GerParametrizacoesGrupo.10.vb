@@ -105,7 +105,7 @@ Partial Public Class GerParametrizacoesGrupo
                         obraAprovacoesInfo.SetColumnNull("NumAprovSolicitacaoPlan_oa")
                     End If
 
-                    gerAprovacao.ExcluirAprovacaoNaoConcluida(EnTipoAprovacao.Solicitacao_de_Pagemento, obrasInfo.Empresa_obr, obrasInfo.Cod_obr)
+                    gerAprovacao.ExcluirAprovacaoNaoConcluida(EnTipoAprovacao.Planejamento, obrasInfo.Empresa_obr, obrasInfo.Cod_obr)
                 End If
 
                 ' 1-UAU_Pedidos - colunaGravar.NumAprovacaoItensPedido_caeo
@@ -169,7 +169,7 @@ Partial Public Class GerParametrizacoesGrupo
                         obraAprovacoesInfo.SetColumnNull("NumAprovFechaCompra_oa")
                     End If
 
-                    gerAprovacao.ExcluirAprovacaoNaoConcluida(EnTipoAprovacao.Fechamento_de_Compra, obrasInfo.Empresa_obr, obrasInfo.Cod_obr)
+                    gerAprovacao.ExcluirAprovacaoNaoConcluida(EnTipoAprovacao.FechamentoCompra, obrasInfo.Empresa_obr, obrasInfo.Cod_obr)
                 End If
 
                 ' 1-UAU_Almoxarifado NumAprov_MovEstoque 
@@ -181,7 +181,7 @@ Partial Public Class GerParametrizacoesGrupo
                         obraAprovacoesInfo.SetColumnNull("NumAprovFaturamentoDireto_oa")
                     End If
 
-                    gerAprovacao.ExcluirAprovacaoNaoConcluida(EnTipoAprovacao.Faturamento_Direto, obrasInfo.Empresa_obr, obrasInfo.Cod_obr)
+                    gerAprovacao.ExcluirAprovacaoNaoConcluida(EnTipoAprovacao.FaturamentoDireto, obrasInfo.Empresa_obr, obrasInfo.Cod_obr)
                 End If
 
                 ' Runs once per project, after all columns are set, so a single save carries every
@@ -313,7 +313,7 @@ Partial Public Class GerParametrizacoesGrupo
                     ' The justification is checked after its approval row is removed. A zero
                     ' number means the approval had no justification.
                     If aprovacaoPedMat.NumJusAprov_ApPedM <> 0 Then
-                        gerAprovacao.ExcluirJustificativaSemVinculoComAprovacoes(EnTipoAprovacao.Pedido_Material, aprovacaoPedMat.NumJusAprov_ApPedM)
+                        gerAprovacao.ExcluirJustificativaSemVinculoComAprovacoes(EnTipoAprovacao.PedidoDeCompraMaterial, aprovacaoPedMat.NumJusAprov_ApPedM)
                     End If
 
                     aprovacaoPedMat.DefaultView.MoveNext()

@@ -155,7 +155,7 @@ Partial Public Class GerParametrizacoesGrupo
                                                                      rsAprovImp.Fields("UsrAprov_ApPedM").Value)
 
                         If rsAprovImp.Fields("NumJusAprov_ApPedM").Value <> 0 Then
-                            objGerAprov.ExcluirJustificativaSemVinculoComAprovacoes(EnTipoAprovacao.tpaPedMat, rsAprovImp.Fields("NumJusAprov_ApPedM").Value)
+                            objGerAprov.ExcluirJustificativaSemVinculoComAprovacoes(EnTipoAprovacao.PedidoDeCompraMaterial, rsAprovImp.Fields("NumJusAprov_ApPedM").Value)
                         End If
 
                         rsAprovImp.MoveNext()
@@ -302,7 +302,7 @@ Partial Public Class GerParametrizacoesGrupo
 
                 Do While Not aprovacaoEncontrada.DefaultView.EOF
                     If aprovacaoEncontrada.GetColumn("NumJustAprov") <> 0 Then
-                        objGerAprov.ExcluirJustificativaSemVinculoComAprovacoes(EnTipoAprovacao.tpaPedServ, aprovacaoEncontrada.GetColumn("NumJustAprov"))
+                        objGerAprov.ExcluirJustificativaSemVinculoComAprovacoes(EnTipoAprovacao.PedidoDeCompraServico, aprovacaoEncontrada.GetColumn("NumJustAprov"))
                     End If
 
                     aprovacaoEncontrada.DefaultView.MoveNext()

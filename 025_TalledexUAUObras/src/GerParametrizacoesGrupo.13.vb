@@ -119,7 +119,7 @@ Partial Public Class GerParametrizacoesGrupo
 
                     If ValidarSeAlterouConfiguracao(valorConfig, novoValorConfig) Then
 
-                        gerAprovacao.ExcluirAprovacaoNaoConcluida(EnTipoAprovacao.Cotacao, CInt(empInfo.Codigo_emp))
+                        gerAprovacao.ExcluirAprovacaoNaoConcluida(EnTipoAprovacao.ConfirmacaoCotacao, CInt(empInfo.Codigo_emp))
 
                         gerConfigUau.GravarConfigEmpresas(CShort(empInfo.Codigo_emp), 0, 0, "wconfcotacao", novoValorConfig)
                     End If
@@ -154,7 +154,7 @@ Partial Public Class GerParametrizacoesGrupo
                         ' Only approvals of installments with status 1 are deleted. The company's
                         ' confirmation status is then updated before the new count is stored.
                         empresas.ExecuteSql(Me.MontarDeleteAprovEmissao(empInfo.Codigo_emp))
-                        gerProcessoPagamento.AtualizarStatusConfEmissao(empInfo.Codigo_emp, Me.usuarioAlteracao, 2)
+                        gerProcessoPagamento.AtualizarStatusConfEmissao(empInfo.Codigo_emp, Me.usuarioAlteracao, 2, True)
 
                         gerConfigUau.GravarConfigEmpresas(CShort(empInfo.Codigo_emp), 0, 0, "wnaprovemissao", novoValorConfig)
                     End If

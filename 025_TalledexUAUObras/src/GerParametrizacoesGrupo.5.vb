@@ -228,7 +228,7 @@ Partial Public Class GerParametrizacoesGrupo
                 codigoObra = "OBRA " & obrasInfoTemp.Cod_obr & "-" & obrasInfoTemp.Empresa_obr
 
                 gerenciadorAnexo.InserirComentario(GerAnexo.TipoComentario.Comentario, codigoObra, comentarioAlteracao, Now, usuarioAlteracao.ToUpper,
-                                    obrasInfoTemp.Empresa_obr, Nothing, GerAnexo.TipoSelecaoComentario.NaoSelecionado, Nothing)
+                                    obrasInfoTemp.Empresa_obr, Nothing, GerAnexo.TipoSelecaoComentario.Nenhum, Nothing)
 
                 gerenciadorAnexo.AtualizarVinculos(GerAnexo.TipoAnexo.Comentario, codigoObra, obrasInfoTemp.Empresa_obr, True)
 
@@ -254,7 +254,7 @@ Partial Public Class GerParametrizacoesGrupo
             codigoEmpresa = "EMPRESA " & empresa
 
             gerenciadorAnexo.InserirComentario(GerAnexo.TipoComentario.Comentario, codigoEmpresa, comentarioAlteracao, Now, usuarioAlteracao.ToUpper,
-                                    0, Nothing, GerAnexo.TipoSelecaoComentario.NaoSelecionado, Nothing)
+                                    0, Nothing, GerAnexo.TipoSelecaoComentario.Nenhum, Nothing)
 
             gerenciadorAnexo.AtualizarVinculos(GerAnexo.TipoAnexo.Comentario, codigoEmpresa, empresa, True)
 

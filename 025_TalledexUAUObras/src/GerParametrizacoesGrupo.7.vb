@@ -157,7 +157,7 @@ Partial Public Class GerParametrizacoesGrupo
 
             ' Permission is checked only after the conflict checks, so conflicts are reported even
             ' to users without creation rights.
-            resultadoInsercao = ValidarPermissaoPlanejamento(obra.Empresa_obr, obra.Cod_obr, usuario, "OBPLNOBR", EnumPermissaoUAU.Criar)
+            resultadoInsercao = ValidarPermissaoPlanejamento(obra.Empresa_obr, obra.Cod_obr, usuario, "OBPLNOBR", EnumPermissaoUAU.Inclusao)
             If Not resultadoInsercao.Sucesso Then
                 retorno.Mensagem = $"Não foi possivel inserir o produto para a obra {obra.Cod_obr}."
                 retorno.AddMensagem(resultadoInsercao.Mensagem)
@@ -214,7 +214,7 @@ Partial Public Class GerParametrizacoesGrupo
             Dim planTotalAux As New PlanTotal
             Dim Id_plt As Integer
 
-            resultadoPadrao = ValidarPermissaoPlanejamento(obra.Empresa_obr, obra.Cod_obr, usuario, "OBPLNOBR", EnumPermissaoUAU.Criar)
+            resultadoPadrao = ValidarPermissaoPlanejamento(obra.Empresa_obr, obra.Cod_obr, usuario, "OBPLNOBR", EnumPermissaoUAU.Inclusao)
 
 
             ' The query returns MAX(Id_plt)+1 for this company and site, and subtracting 1 gives
@@ -280,7 +280,7 @@ Partial Public Class GerParametrizacoesGrupo
                                            AND Obra_plt = '{Replace(obra.Cod_obr, "'", "''")}' ")
             Id_plt = planTotalAux.GetColumn("Id") - 1
 
-            resultadoInsercao = ValidarPermissaoPlanejamento(obra.Empresa_obr, obra.Cod_obr, usuario, "OBPLNOBR", EnumPermissaoUAU.Criar)
+            resultadoInsercao = ValidarPermissaoPlanejamento(obra.Empresa_obr, obra.Cod_obr, usuario, "OBPLNOBR", EnumPermissaoUAU.Inclusao)
             ' Changing the control type needs a separate permission from creating rows.
             resultadoAlteraTipoControle = ValidarPermissaoPlanejamento(obra.Empresa_obr, obra.Cod_obr, usuario, "OBCONTROLAPROVPL", EnumPermissaoUAU.Alteracao)
 
@@ -298,7 +298,7 @@ Partial Public Class GerParametrizacoesGrupo
                     sqlPrincipal.AdicionarComando(MontarPlanServPlanejamento(obra.Empresa_obr, obra.Cod_obr, produto, contrato, servico.Item_plt, servico.Serv_plt, dataInicio, dataFim))
                 Else
                     ' PlanServ rows are matched by service only, not by item.
-                    If (listaServicosPlanServ.Where(Function(x) x.Serv_psr = servico.Serv_plt)).Count() = 0 Then
+                    If (listaServicosPlanServ.Where(Function(x) x.Serv_pls = servico.Serv_plt)).Count() = 0 Then
                         sqlPrincipal.AdicionarComando(MontarPlanServPlanejamento(obra.Empresa_obr, obra.Cod_obr, produto, contrato, servico.Item_plt, servico.Serv_plt, dataInicio, dataFim))
                     End If
 

@@ -20,7 +20,7 @@ Partial Public Class GerParametrizacoesGrupo
             ' Hands this instance's events object to the status controller.
             repObras._EventosAcoesValue = _EventosAcoesValue
 
-            Dim enumPermPlan As EnumPermissaoUAU = EnumPermissaoUAU.Atualizacao
+            Dim enumPermPlan As EnumPermissaoUAU = EnumPermissaoUAU.Alteracao
 
             ' Permission is checked once, before any loop. A denial is only reported when some row
             ' would actually be changed, so a user without permission still gets success if

@@ -305,4 +305,13 @@ Public Class ConfigFiscalGrupoDeEmpresaInfo
         Return _columnNames
     End Function
 
+    ''' <summary>
+    ''' Provisioning of the group (Provisionamento_cfge), copied to each company as its
+    ''' WProvisionamento setting: 0 by item, 1 by classification; Todos (2) is the by-instalment
+    ''' mode that the readers of WProvisionamento take when the setting is absent, so it is removed.
+    ''' </summary>
+    Public Enum TipoProvisionamento As Byte
+        Todos = 2
+    End Enum
+
 End Class

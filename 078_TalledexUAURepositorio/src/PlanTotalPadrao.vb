@@ -18,6 +18,36 @@ Public Class PlanTotalPadrao
         End Try
 
     End Sub
+
+    ''' <summary>
+    ''' Inserts the template service row of objPlanTotalPadraoInfo without Num_plt, the identity of
+    ''' PlanTotalPadrao, and returns the Num_plt the database gave the new row (its inputs in
+    ''' PlanInsumoPadrao point at it through NumPlt_pi).
+    ''' </summary>
+    Public Shadows Function Insert(ByVal objPlanTotalPadraoInfo As PlanTotalPadraoInfo) As Integer
+        Dim parametros As New System.Collections.Specialized.ListDictionary
+        Dim colunas As New List(Of String)
+        Dim valores As New List(Of String)
+
+        Try
+            For Each parametro As UAUADODB.Parameter In {Parameters.NumPpl_plt, Parameters.Item_plt, Parameters.Serv_plt, Parameters.Id_plt,
+                                                         Parameters.Descr_plt, Parameters.G1g2_plt, Parameters.DataIni_plt, Parameters.DataFim_plt,
+                                                         Parameters.ProdEq_plt, Parameters.Custo_plt, Parameters.Anexos_plt, Parameters.Qtde_plt,
+                                                         Parameters.Unid_plt, Parameters.RateioCRD_plt, Parameters.ValidarCusto_plt, Parameters.TipoControle_plt,
+                                                         Parameters.Integrado_plt, Parameters.CodExternoInteg_plt, Parameters.AtInat_plt}
+                Dim coluna As String = parametro.Name.Replace("@", "")
+                colunas.Add("[" & coluna & "]")
+                valores.Add(parametro.Name)
+                parametros.Add(parametro, If(objPlanTotalPadraoInfo.IsColumnNull(coluna), Nothing, objPlanTotalPadraoInfo.GetValueColumn(coluna)))
+            Next
+
+            Me.LoadFromSql(String.Format("INSERT INTO PlanTotalPadrao ({0}) VALUES ({1}) SELECT CAST(SCOPE_IDENTITY() AS INT) AS Num_plt",
+                                         String.Join(", ", colunas), String.Join(", ", valores)), parametros)
+            Return CInt(Me.GetColumn(ColumnNames.Num_plt))
+        Catch ex As Exception
+            Throw
+        End Try
+    End Function
 #End Region
 
 End Class

@@ -10689,7 +10689,7 @@ CREATE TABLE [PlanTotal] (
     PRIMARY KEY ([Contrato_plt], [Empresa_plt], [Item_plt], [Obra_plt], [Prod_plt], [Serv_plt])
 );
 CREATE TABLE [PlanTotalPadrao] (
-    [Num_plt] INT,
+    [Num_plt] INT IDENTITY(1,1),
     [NumPpl_plt] INT,
     [Item_plt] VARCHAR(MAX),
     [Serv_plt] VARCHAR(MAX),
