@@ -54,8 +54,8 @@ Partial Public Class GerPropostaVenda
                 oObrUsr = New ObrUsr
 
                 .Joins.Add(oObrUsr.Esquema, DAL.JoinParameter.enumJoinType.Left)
-                .Joins(oObrUsr.Esquema).Empresa_ppl.JoinColumn = oObrUsr.Parameters.Empresa_uo.ColumnName
-                .Joins(oObrUsr.Esquema).Obra_ppl.JoinColumn = oObrUsr.Parameters.Obra_uo.ColumnName
+                .Joins(oObrUsr.Esquema).Empresa_ppl.JoinColumn = oObrUsr.Parameters.Emp_uo.ColumnName
+                .Joins(oObrUsr.Esquema).Obra_ppl.JoinColumn = oObrUsr.Parameters.Obr_uo.ColumnName
 
                 ' Inner join: a plan product with no unit rows never appears in the list.
                 .Joins.Add("UnidadePer", DAL.JoinParameter.enumJoinType.Inner)
@@ -288,8 +288,8 @@ Partial Public Class GerPropostaVenda
                 Dim oObraUsr As New ObrUsr
                 ' Left join, so projects without user restrictions keep their units.
                 .Joins.Add(oObraUsr.Esquema, DAL.JoinParameter.enumJoinType.Left)
-                .Joins(oObraUsr.Esquema).Empresa_unid.JoinColumn = oObraUsr.Parameters.Empresa_uo.ColumnName
-                .Joins(oObraUsr.Esquema).Obra_unid.JoinColumn = oObraUsr.Parameters.Obra_uo.ColumnName
+                .Joins(oObraUsr.Esquema).Empresa_unid.JoinColumn = oObraUsr.Parameters.Emp_uo.ColumnName
+                .Joins(oObraUsr.Esquema).Obra_unid.JoinColumn = oObraUsr.Parameters.Obr_uo.ColumnName
 
                 'JOIN COM TABELA DE CATEGORIA DE PREÇO 2###############################################################
                 Dim numProd As String = Integer.Parse(codProd, Globalization.CultureInfo.InvariantCulture).ToString(Globalization.CultureInfo.InvariantCulture)

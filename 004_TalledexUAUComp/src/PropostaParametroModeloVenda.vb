@@ -612,4 +612,78 @@ Public Class PropostaParcelasGeradas
             _meioPreferencialRecebimento = Value
         End Set
     End Property
+
+    ''' <summary>
+    ''' The proposal, origin installment, interest rate and charge flags a renegotiation request gives
+    ''' each installment (named as PropostaParcela's columns).
+    ''' </summary>
+    Private _NumProp_ppar As Integer
+    Public Property NumProp_ppar() As Integer
+        Get
+            Return _NumProp_ppar
+        End Get
+        Set(ByVal Value As Integer)
+            _NumProp_ppar = Value
+        End Set
+    End Property
+
+    Private _Origem_ppar As Integer
+    Public Property Origem_ppar() As Integer
+        Get
+            Return _Origem_ppar
+        End Get
+        Set(ByVal Value As Integer)
+            _Origem_ppar = Value
+        End Set
+    End Property
+
+    Private _TaxaJuros_ppar As Double
+    Public Property TaxaJuros_ppar() As Double
+        Get
+            Return _TaxaJuros_ppar
+        End Get
+        Set(ByVal Value As Double)
+            _TaxaJuros_ppar = Value
+        End Set
+    End Property
+
+    Private _Cobrar_juros As Byte
+    Public Property Cobrar_juros() As Byte
+        Get
+            Return _Cobrar_juros
+        End Get
+        Set(ByVal Value As Byte)
+            _Cobrar_juros = Value
+        End Set
+    End Property
+
+    Private _Cobrar_multa As Byte
+    Public Property Cobrar_multa() As Byte
+        Get
+            Return _Cobrar_multa
+        End Get
+        Set(ByVal Value As Byte)
+            _Cobrar_multa = Value
+        End Set
+    End Property
+
+    Private _CobrarImposto_ppar As Byte
+    Public Property CobrarImposto_ppar() As Byte
+        Get
+            Return _CobrarImposto_ppar
+        End Get
+        Set(ByVal Value As Byte)
+            _CobrarImposto_ppar = Value
+        End Set
+    End Property
+
+    Private _CobrarCPMF_ppar As Byte
+    Public Property CobrarCPMF_ppar() As Byte
+        Get
+            Return _CobrarCPMF_ppar
+        End Get
+        Set(ByVal Value As Byte)
+            _CobrarCPMF_ppar = Value
+        End Set
+    End Property
 End Class

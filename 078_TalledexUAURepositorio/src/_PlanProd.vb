@@ -981,6 +981,198 @@ Public MustInherit Class _PlanProd
         End Get
     End Property
 
+#Region "Joins"
+    ''' <summary>
+    ''' The proxy is handed to Query.SetJoins only once, on first access. Joins added later
+    ''' through the same proxy go into that one registered list.
+    ''' </summary>
+    Public ReadOnly Property Joins() As JoinsProxy
+        Get
+            If _joins Is Nothing Then
+                _joins = New JoinsProxy()
+                Query.SetJoins(_joins)
+            End If
+            Return _joins
+        End Get
+    End Property
+
+    Private _joins As JoinsProxy = Nothing
+
+    ''' <summary>
+    ''' Wraps an existing JoinParameter. The join conditions are stored in that JoinParameter,
+    ''' not in this wrapper.
+    ''' </summary>
+    <ComVisible(False)> _
+    Public Class JoinClause
+
+        Public Sub New(ByVal JParameter As JoinParameter)
+            Me._joinparameter = JParameter
+        End Sub
+
+        Public ReadOnly Property TearOff() As TearOffJoinParameter
+            Get
+                If _tearOff Is Nothing Then
+                    _tearOff = New TearOffJoinParameter(Me._joinparameter)
+                End If
+                Return _tearOff
+            End Get
+        End Property
+
+        ''' <summary>
+        ''' Finds or creates a condition keyed by column name; with a source clause the key is
+        ''' [alias].[column] of that clause's table. An existing key returns its condition and
+        ''' Operand is ignored.
+        ''' </summary>
+        Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition
+
+            Dim jc As JoinCondition
+            Dim key As String
+
+            If FromJoinClause Is Nothing Then
+                key = ColumnParameter.Name.Replace("@", "")
+            Else
+                key = "[" & FromJoinClause._joinparameter.JoinedAlias & "].[" & ColumnParameter.Name.Replace("@", "") & "]"
+            End If
+
+            If _joinparameter.JoinConditions.ContainsKey(key) Then
+                jc = _joinparameter.JoinConditions(key)
+            Else
+                jc = New JoinCondition(key, ColumnParameter, "", Operand, False, Nothing, Nothing)
+                _joinparameter.AddJoinCondition(jc)
+            End If
+
+            Return jc
+        End Function
+
+        Public ReadOnly Property Empresa_ppl() As JoinCondition
+            Get
+                If _Empresa_ppl_J Is Nothing Then
+                    _Empresa_ppl_J = TearOff.Empresa_ppl
+                End If
+                Return _Empresa_ppl_J
+            End Get
+        End Property
+
+        Public ReadOnly Property Obra_ppl() As JoinCondition
+            Get
+                If _Obra_ppl_J Is Nothing Then
+                    _Obra_ppl_J = TearOff.Obra_ppl
+                End If
+                Return _Obra_ppl_J
+            End Get
+        End Property
+
+        Public ReadOnly Property Prod_ppl() As JoinCondition
+            Get
+                If _Prod_ppl_J Is Nothing Then
+                    _Prod_ppl_J = TearOff.Prod_ppl
+                End If
+                Return _Prod_ppl_J
+            End Get
+        End Property
+
+        Public ReadOnly Property CodPes_ppl() As JoinCondition
+            Get
+                If _CodPes_ppl_J Is Nothing Then
+                    _CodPes_ppl_J = TearOff.CodPes_ppl
+                End If
+                Return _CodPes_ppl_J
+            End Get
+        End Property
+
+        Private _Empresa_ppl_J As JoinCondition = Nothing
+        Private _Obra_ppl_J As JoinCondition = Nothing
+        Private _Prod_ppl_J As JoinCondition = Nothing
+        Private _CodPes_ppl_J As JoinCondition = Nothing
+
+        Private _joinparameter As JoinParameter
+        Private _tearOff As TearOffJoinParameter
+
+        ''' <summary>
+        ''' Each property returns the condition already stored under the column's name, or
+        ''' creates one with Equal and adds it. Repeated reads never duplicate a condition.
+        ''' </summary>
+        <ComVisible(False)> _
+        Public Class TearOffJoinParameter
+
+            Public Sub New(ByVal clause As JoinParameter)
+                Me._clause = clause
+            End Sub
+
+            Public ReadOnly Property Empresa_ppl() As JoinCondition
+                Get
+                    If _clause.JoinConditions.ContainsKey(ColumnNames.Empresa_ppl) Then
+                        Return _clause.JoinConditions(ColumnNames.Empresa_ppl)
+                    Else
+                        Dim jc As JoinCondition = New JoinCondition(ColumnNames.Empresa_ppl, Parameters.Empresa_ppl, "", WhereParameter.Operand.Equal, False, Nothing, "PlanProd")
+                        Me._clause.AddJoinCondition(jc)
+                        Return jc
+                    End If
+                End Get
+            End Property
+
+            Public ReadOnly Property Obra_ppl() As JoinCondition
+                Get
+                    If _clause.JoinConditions.ContainsKey(ColumnNames.Obra_ppl) Then
+                        Return _clause.JoinConditions(ColumnNames.Obra_ppl)
+                    Else
+                        Dim jc As JoinCondition = New JoinCondition(ColumnNames.Obra_ppl, Parameters.Obra_ppl, "", WhereParameter.Operand.Equal, False, Nothing, "PlanProd")
+                        Me._clause.AddJoinCondition(jc)
+                        Return jc
+                    End If
+                End Get
+            End Property
+
+            Public ReadOnly Property Prod_ppl() As JoinCondition
+                Get
+                    If _clause.JoinConditions.ContainsKey(ColumnNames.Prod_ppl) Then
+                        Return _clause.JoinConditions(ColumnNames.Prod_ppl)
+                    Else
+                        Dim jc As JoinCondition = New JoinCondition(ColumnNames.Prod_ppl, Parameters.Prod_ppl, "", WhereParameter.Operand.Equal, False, Nothing, "PlanProd")
+                        Me._clause.AddJoinCondition(jc)
+                        Return jc
+                    End If
+                End Get
+            End Property
+
+            Public ReadOnly Property CodPes_ppl() As JoinCondition
+                Get
+                    If _clause.JoinConditions.ContainsKey(ColumnNames.CodPes_ppl) Then
+                        Return _clause.JoinConditions(ColumnNames.CodPes_ppl)
+                    Else
+                        Dim jc As JoinCondition = New JoinCondition(ColumnNames.CodPes_ppl, Parameters.CodPes_ppl, "", WhereParameter.Operand.Equal, False, Nothing, "PlanProd")
+                        Me._clause.AddJoinCondition(jc)
+                        Return jc
+                    End If
+                End Get
+            End Property
+
+            Private _clause As JoinParameter
+        End Class
+
+    End Class
+
+    <ComVisible(False)> _
+    Public Class JoinsProxy
+        Inherits ListJoinsParameter
+
+        ''' <summary>
+        ''' Returns Nothing when the alias is not registered. When it is, a new JoinClause
+        ''' wrapping the stored JoinParameter is returned on every call.
+        ''' </summary>
+        Default Public Overloads ReadOnly Property [Item](ByVal JoinedAlias As String) As JoinClause
+            Get
+                If Me.Contains(JoinedAlias) Then
+                    Return New JoinClause(MyBase.Item(JoinedAlias))
+                Else
+                    Return Nothing
+                End If
+            End Get
+        End Property
+
+    End Class
+#End Region
+
     Public Class Parameters
 
         Public Shared ReadOnly Property Empresa_ppl As UAUADODB.Parameter
@@ -1100,6 +1292,22 @@ Public MustInherit Class _PlanProd
         Public Shared ReadOnly Property NumPadrao_ppl As UAUADODB.Parameter
             Get
                 Return UAUADODBUtil.CriaADODBAParameter("@NumPadrao_ppl", SqlDbType.Int, 0)
+            End Get
+        End Property
+
+        ''' <summary>
+        ''' Columns of the tables joined with PlanProd (Pessoas, PrdSrv), for the queries that
+        ''' read them back with the plan.
+        ''' </summary>
+        Public Shared ReadOnly Property Nome_pes As UAUADODB.Parameter
+            Get
+                Return UAUADODBUtil.CriaADODBAParameter("@Nome_pes", SqlDbType.VarChar, 150)
+            End Get
+        End Property
+
+        Public Shared ReadOnly Property Atividade_psc As UAUADODB.Parameter
+            Get
+                Return UAUADODBUtil.CriaADODBAParameter("@Atividade_psc", SqlDbType.TinyInt, 0)
             End Get
         End Property
 

@@ -176,7 +176,7 @@ Namespace Proposta
                 ' customization 12 and product 345 give "PERSONPRODUTO 12-345".
                 Dim vinculo As String = "PERSONPRODUTO " + codPerson.ToString() + "-" + codProduto.ToString()
 
-                ValidarRestOcorrenciaVinculo = anexo.ValidarRestOcorrenciaVinculo(GerAnexo.EnumOcorrenciaRestricao.PersonalizacaoProduto, vinculo, empresa, mensagem)
+                ValidarRestOcorrenciaVinculo = anexo.ValidarRestOcorrenciaVinculo(GerAnexo.EnumOcorrenciaRestricao.BloqueiaLocacaoVendaObjeto, vinculo, empresa, mensagem)
 
                 Return ValidarRestOcorrenciaVinculo
 
@@ -203,12 +203,12 @@ Namespace Proposta
                                                                                              Nothing,
                                                                                              codPerson,
                                                                                              False,
-                                                                                             GerPersonalizacoes.EnumTipoContratoUnidade.Undefined,
+                                                                                             GerPersonalizacoes.EnumTipoContratoUnidade.Todos,
                                                                                              DateTime.Now,
                                                                                              Nothing,
                                                                                              Nothing,
                                                                                              0,
-                                                                                             GerPersonalizacoes.EnumFiltroGraficoTipoContrato.Undefined
+                                                                                             GerPersonalizacoes.EnumFiltroGraficoTipoContrato.SemFiltro
                                                                                              ).Fields("PrecoMin").Value & ""
 
                 If String.IsNullOrEmpty(precoMinimo) Then
@@ -561,7 +561,7 @@ Namespace Proposta
 
         ''' <summary>
         ''' Maps renegotiation parcels onto the given proposal number. TaxaJurosMora fills both
-        ''' JurosParc_ppar and TaxaJuros_ppar, and tax and CPMF are always 0.
+        ''' jurosParcela and TaxaJuros_ppar, and tax and CPMF are always 0.
         ''' </summary>
         Public Function TraduzirRequestParcelasGeradas(proposta As Integer, parcelas As List(Of Models.Proposta.ParcelaRenegociacaoRequest)) As List(Of PropostaParcelasGeradas)
             Try
@@ -577,28 +577,28 @@ Namespace Proposta
                                                                        .Cobrar_juros = prc.JurosAtrasoRenegociacao,
                                                                        .Cobrar_multa = prc.MultaAtrasoRenegociacao,
                                                                        .NumProp_ppar = proposta,
-                                                                       .NumParcGer_ppar = prc.ChaveParcela,
-                                                                       .Tipo_pPar = prc.Tipo,
-                                                                       .NumParc_ppar = prc.Numero,
-                                                                       .Data_ppar = prc.DataVencimento,
-                                                                       .Valor_ppar = prc.Valor,
+                                                                       .chaveParcelaGerada = prc.ChaveParcela,
+                                                                       .tipoParcela = prc.Tipo,
+                                                                       .numeroParcela = prc.Numero,
+                                                                       .dataVencimento = prc.DataVencimento,
+                                                                       .valorParcela = prc.Valor,
                                                                        .Origem_ppar = prc.ChaveParcela,
-                                                                       .JurosParc_ppar = prc.TaxaJurosMora,
-                                                                       .CodTv_ppar = prc.CodigoTipoVencimentoCorrecao,
-                                                                       .AmortParc_ppar = prc.PercentualAmortizacao,
-                                                                       .DataIdxParc_ppar = prc.DataIndexadorCorrecao,
-                                                                       .TotParc_ppar = prc.QtdeParcelas,
-                                                                       .CodIdx_ppar = prc.CodigoIndexadorCorrecao,
+                                                                       .jurosParcela = prc.TaxaJurosMora,
+                                                                       .tipoVencimentoParcela = prc.CodigoTipoVencimentoCorrecao,
+                                                                       .amortizacaoParcela = prc.PercentualAmortizacao,
+                                                                       .dataPlanoIndexParcela = prc.DataIndexadorCorrecao,
+                                                                       .qtdTotalParcela = prc.QtdeParcelas,
+                                                                       .planoIndexReajuste = prc.CodigoIndexadorCorrecao,
                                                                        .TaxaJuros_ppar = prc.TaxaJurosMora,
                                                                        .CobrarImposto_ppar = 0,
                                                                        .CobrarCPMF_ppar = 0,
-                                                                       .GrupoIdx_ppar = prc.GrupoPlanoIndexador,
-                                                                       .DataJurParc_ppar = prc.DataIndexadorJuros,
-                                                                       .GrupoParc_ppar = prc.GrupoParcela,
-                                                                       .DataParc_ppar = prc.DataIncioPagamento,
-                                                                       .TotParcGrupo_ppar = prc.TotalParcelasEmCadaGrupo,
-                                                                        .CarenciaAtraso_ppar = prc.CarenciaJurosMora,
-                                                                        .CarenciaAtrasoCorrecao_ppar = prc.CarenciaCorrecao
+                                                                       .planoIndexParcela = prc.GrupoPlanoIndexador,
+                                                                       .dataJurosParcela = prc.DataIndexadorJuros,
+                                                                       .grupoParcela = prc.GrupoParcela,
+                                                                       .dataIncioParcela = prc.DataIncioPagamento,
+                                                                       .qtdTotalGrupo = prc.TotalParcelasEmCadaGrupo,
+                                                                        .carenciaAtraso = prc.CarenciaJurosMora,
+                                                                        .carenciaAtrasoCorrecao = prc.CarenciaCorrecao
                                                                        })
                                            End Sub)
                 Return listaParcelas.ToList
