@@ -299,7 +299,7 @@ namespace SqlServerStandIn
                         int index = i;
                         string decl = rows.Count == 0 ? SafeDeclared(reader, i) : declared[i];
                         if (identityColumns.Contains(i)) decl = "NUMERIC(38,0)";
-                        else if (decl == "DECIMAL" || decl == "NUMERIC") decl = FullDeclared(reader, i) ?? decl;
+                        else if (decl == "DECIMAL" || decl == "NUMERIC" || decl == "DECIMAL_REAL" || decl == "NUMERIC_REAL") decl = FullDeclared(reader, i) ?? decl;
                         else if (decl == "TEXT" && SqlValues.LooksLikeDates(rows.Select(r => r[index])) && FullDeclared(reader, i) == null) decl = null;
                         columns.Add(SqlValues.ColumnFor(reader.GetName(i), decl, rows.Select(r => r[index])));
                     }

@@ -537,6 +537,11 @@ namespace SqlServerStandIn
                 int onAt = p.FindIndex(x => x.Is("ON"));
                 if (onAt >= 0 && onAt + 1 < p.Count && (p[onAt + 1].Is("PRIMARY") || p[onAt + 1].Text.Equals("PRIMARY", StringComparison.OrdinalIgnoreCase))) p.RemoveRange(onAt, 2);
                 bool tableKey = IsTableKey(p);
+                // DECIMAL/NUMERIC with a scale: SQLite's NUMERIC affinity keeps a whole value as an integer, and 105 / 100
+                // would then divide as integers; the declared name ending in _REAL gives REAL affinity, as SQL Server
+                // keeps the scale, and the name still reads as a decimal of that scale.
+                if (p.Count > 5 && (p[1].Is("DECIMAL") || p[1].Is("NUMERIC")) && p[2].IsSymbol("(") && p[4].IsSymbol(",") && p[5].Text != "0")
+                    p[1] = new SqlToken(TokenKind.Word, p[1].Text.ToUpperInvariant() + "_REAL");
                 if (tableKey && identity != null && KeyColumns(p).Count == 1 && KeyColumns(p)[0].Equals(identity, StringComparison.OrdinalIgnoreCase)) continue;
                 if (p.Count > 1 && !tableKey && !p[0].Is("CONSTRAINT") && !p[0].Is("UNIQUE") && !p[0].Is("FOREIGN") && !p[0].Is("CHECK")
                     && (p[1].Text.IndexOf("CHAR", StringComparison.OrdinalIgnoreCase) >= 0 || p[1].Text.IndexOf("TEXT", StringComparison.OrdinalIgnoreCase) >= 0)

@@ -56,6 +56,19 @@ namespace Backend.Tests
         }
 
         [Fact]
+        public void WholeValueOfAColumnWithScaleDividesWithDecimalsAndIntegersDoNot()
+        {
+            using (var c = _db.Open())
+            {
+                NonQuery(c, "CREATE TABLE Porcentagens (Id INT, Porc NUMERIC(18,6), Inteiro INT)");
+                NonQuery(c, "INSERT INTO Porcentagens (Id, Porc, Inteiro) VALUES (1, 105, 105)");
+                Assert.Equal(1.05m, Convert.ToDecimal(Scalar(c, "SELECT Porc / 100 FROM Porcentagens")));
+                Assert.Equal(1m, Convert.ToDecimal(Scalar(c, "SELECT Inteiro / 100 FROM Porcentagens")));
+                Assert.Equal(105m, Scalar(c, "SELECT Porc FROM Porcentagens WHERE Porc = 105"));
+            }
+        }
+
+        [Fact]
         public void NullParameterIsStoredAsNull()
         {
             using (var c = _db.Open())
