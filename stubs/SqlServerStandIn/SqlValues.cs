@@ -115,6 +115,16 @@ namespace SqlServerStandIn
             c.CreateFunction("GETDATE", () => FormatDate(DateTime.Now));
             c.CreateFunction("GETUTCDATE", () => FormatDate(DateTime.UtcNow));
             c.CreateFunction("NEWID", () => Guid.NewGuid().ToString().ToUpperInvariant());
+            // IDENT_CURRENT('T'): the last identity given in T, kept by SQLite for AUTOINCREMENT keys.
+            c.CreateFunction("IDENT_CURRENT", (string table) =>
+            {
+                using (var cmd = c.CreateCommand())
+                {
+                    cmd.CommandText = "SELECT seq FROM sqlite_sequence WHERE name = @t COLLATE NOCASE";
+                    cmd.Parameters.AddWithValue("@t", table.Trim('[', ']'));
+                    return cmd.ExecuteScalar();
+                }
+            });
             c.CreateFunction("TSQL_LEFT", (object s, long n) => s == null || s is DBNull ? null : Cut(ToText(s), 0, n));
             c.CreateFunction("TSQL_RIGHT", (object s, long n) => s == null || s is DBNull ? null : Right(ToText(s), n));
             c.CreateFunction("TSQL_LEN", (object s) => s == null || s is DBNull ? (long?)null : ToText(s).TrimEnd(' ').Length);

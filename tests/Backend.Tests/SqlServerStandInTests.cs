@@ -108,6 +108,19 @@ namespace Backend.Tests
         }
 
         [Fact]
+        public void IdentCurrentGivesTheLastIdentityOfTheTableInsideABatch()
+        {
+            using (var c = _db.Open())
+            {
+                NonQuery(c, "CREATE TABLE Servicos (Num INT IDENTITY(1,1) PRIMARY KEY, Nome VARCHAR(10))");
+                NonQuery(c, "CREATE TABLE Materiais (Cod VARCHAR(10), NumServico INT)");
+                NonQuery(c, "BEGIN TRAN; INSERT INTO Servicos (Nome) VALUES ('a'); INSERT INTO Servicos (Nome) VALUES ('b'); " +
+                            "INSERT INTO Materiais (Cod, NumServico) VALUES ('m', IDENT_CURRENT('Servicos')); COMMIT");
+                Assert.Equal(2, Convert.ToInt32(Scalar(c, "SELECT NumServico FROM Materiais WHERE Cod = 'm'")));
+            }
+        }
+
+        [Fact]
         public void RolledBackTransactionLeavesNoRowsAndCommittedOneKeepsThem()
         {
             using (var c = _db.Open())

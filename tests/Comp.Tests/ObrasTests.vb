@@ -1,5 +1,8 @@
 ' The template structure of the works groups (025 GerParametrizacoesGrupo) on the stand-in: each service
-' row takes the number the database gives it, and its materials are tied to that number.
+' row takes the number the database gives it, and its materials are tied to that number, whether saved one
+' insert at a time or queued in one batch.
+Imports Talledex.UAU.Repositorio
+
 <Collection("Banco")>
 Public Class ObrasTests
     Private ReadOnly _banco As BancoFixture
@@ -8,20 +11,42 @@ Public Class ObrasTests
         _banco = banco
     End Sub
 
+    Private Function Servico(ByVal numPpl As Integer, ByVal codigo As String) As PlanTotalPadraoInfo
+        Return New PlanTotalPadraoInfo With {.NumPpl_plt = numPpl, .Item_plt = "01", .Serv_plt = codigo, .Descr_plt = codigo, .Custo_plt = "", .Unid_plt = "m2",
+                                           .Id_plt = 1, .G1g2_plt = 1, .ProdEq_plt = 0, .Anexos_plt = 0, .Qtde_plt = 2, .RateioCRD_plt = False,
+                                           .ValidarCusto_plt = False, .TipoControle_plt = 0, .Integrado_plt = False, .AtInat_plt = 0}
+    End Function
+
+    Private Function Materiais(ByVal codigo As String) As List(Of PlanInsumoPadraoInfo)
+        Return New List(Of PlanInsumoPadraoInfo) From {New PlanInsumoPadraoInfo With {.CodIns_pi = "I" & codigo, .NumPpl_pi = 99, .AtInat_pi = 0, .Unid_pi = "m2", .UsrAlt_pi = "ana", .DataAlt_pi = Date.Today}}
+    End Function
+
+    Private Function MateriaisLigados(ByVal numPpl As Integer) As IEnumerable(Of String)
+        Dim ligados As New DataTable
+        Using adaptador As New SqlClient.SqlDataAdapter($"SELECT CodIns_pi, Serv_plt, NumPpl_pi FROM PlanInsumoPadrao INNER JOIN PlanTotalPadrao ON Num_plt = NumPlt_pi WHERE NumPpl_pi = {numPpl} ORDER BY CodIns_pi", _banco.Conexao)
+            adaptador.Fill(ligados)
+        End Using
+        Return ligados.Rows.Cast(Of DataRow)().Select(Function(r) $"{r(0)} {r(1)} {r(2)}").ToList()
+    End Function
+
     <Fact>
     Public Sub MateriaisDoServicoPadraoFicamComONumeroDadoAoServico()
         Using grupos As New Talledex.UAU.Obras.GerParametrizacoesGrupo
-            For Each servico In {"S01", "S02"}
-                Dim servicoPadrao As New Talledex.UAU.Repositorio.PlanTotalPadraoInfo With {.NumPpl_plt = 5, .Item_plt = "01", .Serv_plt = servico}
-                grupos.GravarServicoInsumoEstruturaPadrao(servicoPadrao, New List(Of Talledex.UAU.Repositorio.PlanInsumoPadraoInfo) From {
-                    New Talledex.UAU.Repositorio.PlanInsumoPadraoInfo With {.CodIns_pi = "I" & servico, .NumPpl_pi = 99, .Unid_pi = "m2", .UsrAlt_pi = "ana", .DataAlt_pi = Date.Today}})
+            For Each codigo In {"S01", "S02"}
+                grupos.GravarServicoInsumoEstruturaPadrao(Servico(5, codigo), Materiais(codigo))
             Next
         End Using
+        Assert.Equal({"IS01 S01 5", "IS02 S02 5"}, MateriaisLigados(5))
+    End Sub
 
-        Dim ligados As New DataTable
-        Using adaptador As New SqlClient.SqlDataAdapter("SELECT CodIns_pi, Serv_plt, NumPpl_pi FROM PlanInsumoPadrao INNER JOIN PlanTotalPadrao ON Num_plt = NumPlt_pi ORDER BY CodIns_pi", _banco.Conexao)
-            adaptador.Fill(ligados)
+    <Fact>
+    Public Sub EmLoteOsMateriaisFicamComOServicoInseridoAntesDeles()
+        Using grupos As New Talledex.UAU.Obras.GerParametrizacoesGrupo
+            For Each codigo In {"T01", "T02"}
+                grupos.GravarServicoInsumoEstruturaPadraoEmMassa(Servico(6, codigo), Materiais(codigo))
+            Next
+            grupos.ExecutarComando()
         End Using
-        Assert.Equal({"IS01 S01 5", "IS02 S02 5"}, ligados.Rows.Cast(Of DataRow)().Select(Function(r) $"{r(0)} {r(1)} {r(2)}"))
+        Assert.Equal({"IT01 T01 6", "IT02 T02 6"}, MateriaisLigados(6))
     End Sub
 End Class

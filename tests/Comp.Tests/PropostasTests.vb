@@ -37,4 +37,24 @@ Public Class PropostasTests
         Assert.Empty(produtos("P1", "bia"))
         Assert.Equal({10}, produtos("P2", "bia"))
     End Sub
+
+    <Fact>
+    Public Sub PrecoMinimoDaUnidadeEAPorcentagemDoValorDaCategoriaNaDataDaProposta()
+        ' The category's value on the proposal's date is the last one not after it (200000, not 300000).
+        _banco.Executar("INSERT INTO CategoriasPrecoProd (Empresa_cpp, NumProd_cpp, Codigo_cpp, Data_cpp, Valor_cpp) VALUES (4, 20, 'A', '2024-01-01', 200000)")
+        _banco.Executar("INSERT INTO CategoriasPrecoProd (Empresa_cpp, NumProd_cpp, Codigo_cpp, Data_cpp, Valor_cpp) VALUES (4, 20, 'A', '2024-06-01', 300000)")
+        ' Unit 1 has no detail row; unit 2 is a contract of type 0; unit 3 is sold.
+        For Each unidade In {(1, 105, 0), (2, 100, 0), (3, 100, 1)}
+            _banco.Executar($"INSERT INTO UnidadePer (Empresa_unid, Obra_unid, Prod_unid, NumPer_unid, Codigo_Unid, PorcentPr_Unid, ValPreco_unid, Qtde_unid, Vendido_unid) VALUES (4, 'Q1', 20, {unidade.Item1}, 'A', {unidade.Item2}, 999, 2, {unidade.Item3})")
+        Next
+        _banco.Executar("INSERT INTO UnidadeDetalhe (Empresa_udt, Prod_udt, NumPer_udt, TipoContrato_udt) VALUES (4, 20, 2, 0)")
+
+        Dim unidades = New Talledex.UAU.Comp.GerPropostaVenda().ConsultarPlanProdPerson("1", 4, "Q1", "ana", 0, 20, "2024-03-01", 0)
+        Dim precos As New Dictionary(Of Integer, Decimal)
+        While Not unidades.DefaultView.EOF
+            precos(unidades.NumPer_unid) = CDec(unidades.GetColumn("PrecoMin"))
+            unidades.MoveNext()
+        End While
+        Assert.Equal({"1 210000", "2 200000"}, precos.OrderBy(Function(p) p.Key).Select(Function(p) $"{p.Key} {p.Value:0}"))
+    End Sub
 End Class
