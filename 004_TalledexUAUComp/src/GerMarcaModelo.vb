@@ -91,7 +91,6 @@ Public Class GerMarcaModelo
 
         Dim resultadoExecucao As New ResultadoExecucao
         Dim dt As DataTable
-        Dim da As New OleDb.OleDbDataAdapter
         Dim ds As New DataSet
         Dim codigo_marc As String
         Dim desc_marc As String

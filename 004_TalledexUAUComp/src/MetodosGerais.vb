@@ -715,54 +715,39 @@ Public Class MetodosGerais
     Public Shared Function RetornaDataSet(ByVal SQL As String, _
                                           ByVal Parametros() As OleDb.OleDbParameter, _
                                           ByVal Tipo As System.Data.CommandType) As DataSet
-
-        Dim conString As String
-        Dim conStringDB As String = ""
-        conStringDB = DAL.UAUADODBUtil.GetConnectionStringUAU(conStringDB, False, False)
-        conString = conStringDB
-
-        Dim con As OleDbConnection
-        con = New OleDbConnection(conString)
+        ' OleDb reaches SQL Server through a COM provider, which this platform lacks: Mono answers
+        ' NotImplementedException, and an OleDb connection or command, once made, ends the process
+        ' when it is finalized. The query runs on the data layer's connection instead.
+        Dim entidade As New DAL.SqlClientEntity()
+        Dim valores As New Collections.Specialized.ListDictionary
 
         Dim ds As DataSet
         ds = New DataSet
 
-        Dim cmdConsultar As OleDbCommand
-        cmdConsultar = New OleDbCommand(SQL, con)
-
         Try
-            con.Open()
-
-            ' Sets the session language and month-day-year date order on this connection before
-            ' the query, so date literals built by FormatarDataBD and BuildInsertCommands are read
-            ' as MM/dd/yyyy.
-            cmdConsultar = New OleDbCommand("SET LANGUAGE us_english", con)
-            cmdConsultar.ExecuteNonQuery()
-            cmdConsultar = New OleDbCommand("SET DATEFORMAT mdy", con)
-            cmdConsultar.ExecuteNonQuery()
-            cmdConsultar = New OleDbCommand(SQL, con)
-            cmdConsultar.CommandType = Tipo
-
             ' A Nothing array, or Nothing entries in it, are skipped. OLE DB parameters are bound
             ' by position, so the array order must match the placeholders in SQL.
             If System.Object.ReferenceEquals(Parametros, Nothing) = False Then 'do net2
                 For x = 0 To Parametros.GetLength(0) - 1
                     If System.Object.ReferenceEquals(Parametros(x), Nothing) = False Then 'do net2
-                        cmdConsultar.Parameters.Add(Parametros(x))
+                        valores.Add(DAL.UAUADODBUtil.CriaADODBAParameter(Parametros(x).ParameterName, New SqlClient.SqlParameter With {.DbType = Parametros(x).DbType}.SqlDbType, Parametros(x).Size), Parametros(x).Value)
                     End If
                 Next
             End If
 
-            Dim da As OleDbDataAdapter = New OleDbDataAdapter(cmdConsultar)
-            da.Fill(ds)
+            ' Sets the session language and month-day-year date order in the same batch, before
+            ' the query, so date literals built by FormatarDataBD and BuildInsertCommands are read
+            ' as MM/dd/yyyy.
+            If Tipo = CommandType.StoredProcedure Then
+                DAL.UAUADODBUtil.PreencherComRecordset(ds, entidade.ExecuteSql(SQL, valores, UAUADODB.CommandTypeEnum.adCmdStoredProc), "Table")
+            Else
+                DAL.UAUADODBUtil.PreencherComRecordset(ds, entidade.ExecuteSql("SET LANGUAGE us_english; SET DATEFORMAT mdy; " & SQL, valores), "Table")
+            End If
 
             Return ds
 
         Catch ex As Exception
             Throw ex
-        Finally
-            ' Runs on success and on failure, so the connection is always closed.
-            con.Close()
         End Try
 
     End Function

@@ -429,7 +429,6 @@ Partial Public Class ConfiguracaoParcelasReceberRecebida
 
     Private Sub ProcessaVendasPorParametro(vendasEmProcessamento As VendasASeremProcessadas)
         Dim tabela As New RecordsetClass
-        Dim daOle As New OleDbDataAdapter
 
         Dim persistenceThread As IPersistence
 
@@ -751,7 +750,6 @@ Partial Public Class ConfiguracaoParcelasReceberRecebida
 
     Public Overrides Function BuscarDataSetParcelasDaVenda() As DataTable
         Dim tabela As New RecordsetClass
-        Dim daOle As New OleDbDataAdapter
         Dim persistence As IPersistence = SqlServerPersistence.NewInstance
         AguardarTerminoServico()
         SyncLock _pilhaParcelasVendas

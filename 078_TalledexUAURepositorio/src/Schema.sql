@@ -19569,3 +19569,81 @@ CREATE TABLE [VendasRecebidas] (
     [NumCsf_vrec] INT,
     [UtilizarDescUltimaParc_vrec] BIT
 );
+CREATE TABLE [CategSetTributacao] (
+    [CodTipoTrib_catImp] TINYINT,
+    [TipoImposto_catImp] TINYINT,
+    [NumSet_catImp] SMALLINT,
+    [NumContEmpreeSet_catImp] VARCHAR(40),
+    [CodEmpreeSet_catImp] VARCHAR(50),
+    [EmpSet_catImp] SMALLINT,
+    [NumCatSet_catImp] INT,
+    [AliqImposto_catImp] NUMERIC(9,6),
+    [CodigoTv_catImp] VARCHAR(5),
+    [UsrAlt_catImp] VARCHAR(8),
+    [DataAlt_catImp] DATETIME,
+    PRIMARY KEY ([CodEmpreeSet_catImp], [CodTipoTrib_catImp], [EmpSet_catImp], [NumContEmpreeSet_catImp], [NumSet_catImp], [TipoImposto_catImp])
+);
+CREATE TABLE [HistoricoPrecoOrcamento] (
+    [Num_hpo] INT IDENTITY(1,1),
+    [PrecoAnt_hpo] NUMERIC(18,6),
+    [PrecoPos_hpo] NUMERIC(18,6),
+    [DataAlt_hpo] DATETIME,
+    [Origem_hpo] TINYINT,
+    [DescrOrigem_hpo] VARCHAR(500),
+    [UsrAlt_hpo] VARCHAR(8),
+    [Empresa_hpo] SMALLINT,
+    [Obra_hpo] VARCHAR(5),
+    [CodOrc_hpo] INT,
+    [CodIns_hpo] VARCHAR(10),
+    PRIMARY KEY ([Num_hpo])
+);
+CREATE TABLE [ItensReajcontrato] (
+    [Empresa_item] SMALLINT,
+    [Contrato_item] INT,
+    [CodReaj_item] SMALLINT,
+    [DtBase_item] DATETIME,
+    [Indice_item] VARCHAR(5),
+    PRIMARY KEY ([CodReaj_item], [Contrato_item], [DtBase_item], [Empresa_item])
+);
+CREATE TABLE [Medicoes] (
+    [Empresa_med] SMALLINT,
+    [Contrato_med] INT,
+    [Cod_med] INT,
+    [Acres_med] NUMERIC(18,6),
+    [Desc_med] NUMERIC(18,6),
+    [Valor_med] NUMERIC(18,6),
+    [DtCriacao_med] DATETIME,
+    [Quem_med] VARCHAR(50),
+    [Obs_med] VARCHAR(2000),
+    [Status_med] TINYINT,
+    [UsrAprov_med] VARCHAR(8),
+    [DataAprov_med] DATETIME,
+    [Ultima_med] TINYINT,
+    [Anexos_med] TINYINT,
+    [ValorExcedente_med] NUMERIC(18,6),
+    [DescVinc_med] NUMERIC(18,6),
+    [DataReajuste_med] DATETIME,
+    [CalcAprov_med] BIT,
+    [CodPes_med] INT,
+    [NumCid_med] INT,
+    [CodServicoNFSe_med] VARCHAR(10),
+    PRIMARY KEY ([Cod_med], [Contrato_med], [Empresa_med])
+);
+CREATE TABLE [VoltaLogExecucao] (
+    [Empresa_vle] SMALLINT,
+    [Obra_vle] VARCHAR(5),
+    [Mes_vle] DATETIME,
+    [Num_vle] INT,
+    [Tipo_vle] TINYINT,
+    [Log_vle] TEXT,
+    [DataExecucao_vle] DATETIME,
+    [LogErro_vle] TINYINT,
+    PRIMARY KEY ([Empresa_vle], [Mes_vle], [Num_vle], [Obra_vle])
+);
+-- The description of each planning item: its row without a service in PlanTotal (the follow-ups of
+-- contracts and the FVS read it by company, work, product, contract and item).
+CREATE VIEW [VWDescrItensPl] AS
+SELECT Empresa_plt AS Empresa_descitem, Obra_plt AS Obra_descitem, Prod_plt AS Produto_descitem,
+       Contrato_plt AS Contrato_descitem, Item_plt AS Item_descitem, Descr_plt AS Descr_descitem
+FROM PlanTotal
+WHERE ISNULL(Serv_plt, '') = '';

@@ -279,11 +279,19 @@ namespace SqlServerStandIn
                 {
                     var rows = new List<object[]>();
                     var declared = new string[reader.FieldCount];
+                    var declaredFromNull = new bool[reader.FieldCount];
                     while (reader.Read())
                     {
                         var row = new object[reader.FieldCount];
                         reader.GetValues(row);
-                        if (rows.Count == 0) for (int i = 0; i < row.Length; i++) declared[i] = reader.GetDataTypeName(i);
+                        // An expression has no declared type, and SQLite names the type of the value it holds: a NULL in
+                        // the first row says nothing of the rows after it, so the first row with a value decides.
+                        for (int i = 0; i < row.Length; i++)
+                            if (rows.Count == 0 || declaredFromNull[i])
+                            {
+                                declared[i] = reader.GetDataTypeName(i);
+                                declaredFromNull[i] = row[i] is DBNull;
+                            }
                         rows.Add(row);
                     }
                     if (assigned.Count > 0)

@@ -69,6 +69,24 @@ namespace Backend.Tests
         }
 
         [Fact]
+        public void TextExpressionWhoseFirstRowIsNullStaysText()
+        {
+            using (var c = _db.Open())
+            {
+                NonQuery(c, "CREATE TABLE Itens (Ordem INT, Item VARCHAR(10), Descr VARCHAR(20))");
+                NonQuery(c, "INSERT INTO Itens VALUES (1, NULL, 'a'); INSERT INTO Itens VALUES (2, '01', 'Fundação')");
+                using (var cmd = new SqlCommand("SELECT Item + ' - ' + Descr AS Texto FROM Itens ORDER BY Ordem", c))
+                using (var r = cmd.ExecuteReader())
+                {
+                    Assert.True(r.Read());
+                    Assert.True(r.IsDBNull(0));
+                    Assert.True(r.Read());
+                    Assert.Equal("01 - Fundação", r.GetString(0));
+                }
+            }
+        }
+
+        [Fact]
         public void NullParameterIsStoredAsNull()
         {
             using (var c = _db.Open())

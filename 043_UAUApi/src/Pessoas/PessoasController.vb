@@ -43,7 +43,6 @@ Namespace Pessoas
             Try
                 Dim pessoas As New GerPessoas
                 Dim ds As New DataSet ' Conjunto de dados que contera as informacoes
-                Dim da As New OleDbDataAdapter ' objeto de acesso aos dados
 
                 Global.Talledex.UAU.DAL.UAUADODBUtil.PreencherComRecordset(ds, pessoas.ConsultarProfissoes(request.status).DefaultView, "Profissao")
 
@@ -63,7 +62,6 @@ Namespace Pessoas
             Try
                 Dim pessoas As New GerPessoas
                 Dim ds As New DataSet ' Conjunto de dados que contera as informacoes
-                Dim da As New OleDbDataAdapter ' objeto de acesso aos dados
 
                 Global.Talledex.UAU.DAL.UAUADODBUtil.PreencherComRecordset(ds, pessoas.ConsultarProfissaoChave(request.codigo_profissao).DefaultView, "Profissao")
 
@@ -126,7 +124,6 @@ Namespace Pessoas
             Try
                 Dim pessoas As New GerPessoas
                 Dim ds As New DataSet ' Conjunto de dados que contera as informacoes
-                Dim da As New OleDbDataAdapter ' objeto de acesso aos dados
 
                 Global.Talledex.UAU.DAL.UAUADODBUtil.PreencherComRecordset(ds, pessoas.ConsultarPesJurCodigo(request.codigopessoa_jur).DefaultView, "PesJur")
 
@@ -146,7 +143,6 @@ Namespace Pessoas
             Try
                 Dim pessoas As New GerPessoas
                 Dim ds As New DataSet ' Conjunto de dados que contera as informacoes
-                Dim da As New OleDbDataAdapter ' objeto de acesso aos dados
 
                 Global.Talledex.UAU.DAL.UAUADODBUtil.PreencherComRecordset(ds, pessoas.ConsultarPessoasPorChave(request.codigo_pessoa).DefaultView, "Pessoas")
 

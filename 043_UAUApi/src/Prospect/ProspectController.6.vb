@@ -25,7 +25,6 @@ Namespace Prospect
                 Dim prospectRepositorio As New Repositorio.Prospect
                 Dim pesquisaProspect As Models.Prospect.ProspectResponsavel
                 Dim listaProspect As New List(Of Models.Prospect.ProspectResponsavel)
-                Dim da As New System.Data.OleDb.OleDbDataAdapter
                 Dim rsProspect As UAUrecordset
 
                 ' The recordset comes from the business component's default view. The loop below
