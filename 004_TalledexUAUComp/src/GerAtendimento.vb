@@ -1391,6 +1391,7 @@ Public Class GerAtendimento
 
                 .Where.Vendido_unid.Operator = WhereParameter.Operand.in
                 .Where.Vendido_unid.Value = "0, 2, 3, 7, 8, 10"
+                .Where.Vendido_unid.UseParameter = False
 
                 pessoa.Where.Cod_pes.Operator = WhereParameter.Operand.Igual
                 ' UseParameter False writes the value into the SQL text. The SQL is regenerated
@@ -1538,6 +1539,7 @@ Public Class GerAtendimento
 
                 .Where.Vendido_unid.Operator = WhereParameter.Operand.in
                 .Where.Vendido_unid.Value = "0, 2, 3, 7, 8, 10"
+                .Where.Vendido_unid.UseParameter = False
 
                 .Where.Empresa_unid.UseParameter = False
                 .Where.Empresa_unid.Value = empresa

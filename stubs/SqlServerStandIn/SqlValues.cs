@@ -129,6 +129,8 @@ namespace SqlServerStandIn
             c.CreateFunction("TSQL_RIGHT", (object s, long n) => s == null || s is DBNull ? null : Right(ToText(s), n));
             c.CreateFunction("TSQL_LEN", (object s) => s == null || s is DBNull ? (long?)null : ToText(s).TrimEnd(' ').Length);
             c.CreateFunction("CHARINDEX", (object find, object s) => s == null || s is DBNull || find == null || find is DBNull ? (long?)null : ToText(s).IndexOf(ToText(find), StringComparison.OrdinalIgnoreCase) + 1);
+            c.CreateFunction("CHARINDEX", (object find, object s, long start) => s == null || s is DBNull || find == null || find is DBNull ? (long?)null
+                : ToText(s).IndexOf(ToText(find), (int)Math.Min(Math.Max(start - 1, 0), ToText(s).Length), StringComparison.OrdinalIgnoreCase) + 1);
             c.CreateFunction("YEAR", (object d) => Part(d, t => t.Year));
             c.CreateFunction("MONTH", (object d) => Part(d, t => t.Month));
             c.CreateFunction("DAY", (object d) => Part(d, t => t.Day));

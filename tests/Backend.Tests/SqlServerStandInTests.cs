@@ -87,6 +87,16 @@ namespace Backend.Tests
         }
 
         [Fact]
+        public void CharIndexFromAStartPositionFindsTheNextOccurrence()
+        {
+            using (var c = _db.Open())
+            {
+                Assert.Equal(5, Convert.ToInt32(Scalar(c, "SELECT CHARINDEX(',', 'a,b,c', 3) + 1")));
+                Assert.Equal(2, Convert.ToInt32(Scalar(c, "SELECT CHARINDEX(',', 'a,b,c')")));
+            }
+        }
+
+        [Fact]
         public void NullParameterIsStoredAsNull()
         {
             using (var c = _db.Open())
