@@ -200,6 +200,8 @@ namespace SqlServerStandIn
                 tokens.Insert(1, new SqlToken(TokenKind.Word, "TEMP"));
             for (int i = 0; i < tokens.Count; i++)
                 if (tokens[i].Kind == TokenKind.Word && tokens[i].Text.StartsWith("#")) tokens[i] = new SqlToken(TokenKind.Name, tokens[i].Text);
+            tokens = DeleteJoin(tokens);
+            tokens = EqualsAliases(tokens);
             tokens = Top(tokens);
             tokens = Output(tokens);
             tokens = OffsetFetch(tokens);
@@ -343,6 +345,86 @@ namespace SqlServerStandIn
         }
 
         /// <summary>SELECT [DISTINCT] TOP n / TOP (n) ... becomes ... LIMIT n at the end of its query.</summary>
+        /// <summary>DELETE [FROM] target FROM joined tables [WHERE ...] (T-SQL's delete through a join, which SQLite lacks):
+        /// the rows of the target table that the join selects, by their rowid.</summary>
+        private static List<SqlToken> DeleteJoin(List<SqlToken> t)
+        {
+            if (t.Count < 4 || !t[0].Is("DELETE")) return t;
+            int i = t[1].Is("FROM") ? 2 : 1;
+            while (i + 2 < t.Count && t[i + 1].IsSymbol(".")) i += 2; // dbo.Table
+            if (i + 1 >= t.Count || !t[i + 1].Is("FROM")) return t;
+            var target = t[i];
+            var rest = t.GetRange(i + 2, t.Count - i - 2);
+            // The target may be an alias that the joined tables give: "DELETE t FROM Tabela AS t JOIN ...".
+            var table = target;
+            for (int k = 0, depth = 0; k < rest.Count; k++)
+            {
+                if (rest[k].IsSymbol("(")) depth++;
+                else if (rest[k].IsSymbol(")")) depth--;
+                if (depth != 0 || !string.Equals(rest[k].Text, target.Text, StringComparison.OrdinalIgnoreCase) || (k + 1 < rest.Count && rest[k + 1].IsSymbol("."))) continue;
+                int before = k > 0 && rest[k - 1].Is("AS") ? k - 2 : k - 1;
+                bool tableStarts = before == 0 || (before > 0 && (rest[before - 1].Is("JOIN") || rest[before - 1].Is("FROM") || rest[before - 1].IsSymbol(",")));
+                if (before >= 0 && tableStarts && (rest[before].Kind == TokenKind.Word || rest[before].Kind == TokenKind.Name)) table = rest[before];
+                break;
+            }
+            var r = new List<SqlToken> { t[0], new SqlToken(TokenKind.Word, "FROM"), table, new SqlToken(TokenKind.Word, "WHERE"), new SqlToken(TokenKind.Word, "rowid"),
+                new SqlToken(TokenKind.Word, "IN"), Sym("("), new SqlToken(TokenKind.Word, "SELECT"), target, Sym("."), new SqlToken(TokenKind.Word, "rowid"), new SqlToken(TokenKind.Word, "FROM") };
+            r.AddRange(rest);
+            r.Add(Sym(")"));
+            return r;
+        }
+
+        /// <summary>"alias = expression" in a select list (T-SQL's other way of naming a column) becomes "expression AS alias".</summary>
+        private static List<SqlToken> EqualsAliases(List<SqlToken> t)
+        {
+            var r = new List<SqlToken>(t);
+            var lists = new Stack<int>(); // the depth of each SELECT whose column list is being read
+            int depth = 0;
+            for (int i = 0; i < r.Count; i++)
+            {
+                var x = r[i];
+                int start = -1;
+                if (x.IsSymbol("(")) depth++;
+                else if (x.IsSymbol(")"))
+                {
+                    while (lists.Count > 0 && lists.Peek() >= depth) lists.Pop();
+                    depth--;
+                }
+                else if (x.Is("SELECT"))
+                {
+                    lists.Push(depth);
+                    start = i + 1;
+                    if (start < r.Count && (r[start].Is("DISTINCT") || r[start].Is("ALL"))) start++;
+                    if (start < r.Count && r[start].Is("TOP"))
+                    {
+                        start = start + 1 < r.Count && r[start + 1].IsSymbol("(") ? Close(r, start + 1) + 1 : start + 2;
+                        if (start < r.Count && r[start].Is("PERCENT")) start++;
+                    }
+                }
+                else if (lists.Count > 0 && lists.Peek() == depth)
+                {
+                    if (x.IsSymbol(",")) start = i + 1;
+                    else if (x.Is("FROM") || x.Is("INTO") || x.Is("WHERE") || x.Is("UNION") || x.Is("ORDER") || x.Is("GROUP")) lists.Pop();
+                }
+                if (start < 0 || start + 2 >= r.Count || !(r[start].Kind == TokenKind.Word || r[start].Kind == TokenKind.Name) || !r[start + 1].IsSymbol("=")) continue;
+                int end = start + 2, local = 0;
+                for (; end < r.Count; end++)
+                {
+                    if (r[end].IsSymbol("(")) local++;
+                    else if (r[end].IsSymbol(")") && --local < 0) break;
+                    else if (local == 0 && (r[end].IsSymbol(",") || r[end].Is("FROM") || r[end].Is("INTO"))) break;
+                }
+                var alias = r[start];
+                var expression = r.GetRange(start + 2, end - start - 2);
+                r.RemoveRange(start, end - start);
+                expression.Add(new SqlToken(TokenKind.Word, "AS"));
+                expression.Add(alias);
+                r.InsertRange(start, expression);
+                if (start > i + 1) i = start - 1;
+            }
+            return r;
+        }
+
         private static List<SqlToken> Top(List<SqlToken> t)
         {
             for (int i = 0; i < t.Count; i++)

@@ -97,6 +97,33 @@ namespace Backend.Tests
         }
 
         [Fact]
+        public void DeleteThroughAJoinRemovesOnlyTheRowsTheJoinSelects()
+        {
+            using (var c = _db.Open())
+            {
+                NonQuery(c, "CREATE TABLE Taxas (Venda INT, Valor INT); CREATE TABLE Pagas (Venda INT)");
+                NonQuery(c, "INSERT INTO Taxas VALUES (1, 10); INSERT INTO Taxas VALUES (2, 20); INSERT INTO Taxas VALUES (3, 30); INSERT INTO Pagas VALUES (2)");
+                NonQuery(c, "DELETE FROM Taxas FROM Taxas LEFT JOIN Pagas ON Pagas.Venda = Taxas.Venda WHERE Pagas.Venda IS NULL AND Taxas.Valor > 10");
+                NonQuery(c, "DELETE t FROM Taxas AS t INNER JOIN Pagas p ON p.Venda = t.Venda");
+                Assert.Equal(1, Convert.ToInt32(Scalar(c, "SELECT SUM(Venda) FROM Taxas")));
+            }
+        }
+
+        [Fact]
+        public void ColumnNamedWithEqualsTakesThatName()
+        {
+            using (var c = _db.Open())
+            using (var cmd = new SqlCommand("SELECT Tipo = 'Emissão', Total = (SELECT COUNT(*) FROM (SELECT Um = 1) AS x), 3 AS Tres", c))
+            using (var r = cmd.ExecuteReader())
+            {
+                Assert.True(r.Read());
+                Assert.Equal("Emissão", r["Tipo"]);
+                Assert.Equal(1, Convert.ToInt32(r["Total"]));
+                Assert.Equal(3, Convert.ToInt32(r["Tres"]));
+            }
+        }
+
+        [Fact]
         public void NullParameterIsStoredAsNull()
         {
             using (var c = _db.Open())
