@@ -30,11 +30,8 @@ Public Class PlanTotalPadrao
         Dim valores As New List(Of String)
 
         Try
-            For Each parametro As UAUADODB.Parameter In {Parameters.NumPpl_plt, Parameters.Item_plt, Parameters.Serv_plt, Parameters.Id_plt,
-                                                         Parameters.Descr_plt, Parameters.G1g2_plt, Parameters.DataIni_plt, Parameters.DataFim_plt,
-                                                         Parameters.ProdEq_plt, Parameters.Custo_plt, Parameters.Anexos_plt, Parameters.Qtde_plt,
-                                                         Parameters.Unid_plt, Parameters.RateioCRD_plt, Parameters.ValidarCusto_plt, Parameters.TipoControle_plt,
-                                                         Parameters.Integrado_plt, Parameters.CodExternoInteg_plt, Parameters.AtInat_plt}
+            For Each parametro As UAUADODB.Parameter In GetInsertCommand().Parameters
+                If parametro.Name = Parameters.Num_plt.Name Then Continue For
                 Dim coluna As String = parametro.Name.Replace("@", "")
                 colunas.Add("[" & coluna & "]")
                 valores.Add(parametro.Name)

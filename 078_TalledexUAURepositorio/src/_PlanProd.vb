@@ -1297,17 +1297,17 @@ Public MustInherit Class _PlanProd
 
         ''' <summary>
         ''' Columns of the tables joined with PlanProd (Pessoas, PrdSrv), for the queries that
-        ''' read them back with the plan.
+        ''' read them back with the plan: the joined table's own parameters.
         ''' </summary>
         Public Shared ReadOnly Property Nome_pes As UAUADODB.Parameter
             Get
-                Return UAUADODBUtil.CriaADODBAParameter("@Nome_pes", SqlDbType.VarChar, 150)
+                Return _Pessoas.Parameters.Nome_pes
             End Get
         End Property
 
         Public Shared ReadOnly Property Atividade_psc As UAUADODB.Parameter
             Get
-                Return UAUADODBUtil.CriaADODBAParameter("@Atividade_psc", SqlDbType.TinyInt, 0)
+                Return _PrdSrv.Parameters.Atividade_psc
             End Get
         End Property
 

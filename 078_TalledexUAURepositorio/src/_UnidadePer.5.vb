@@ -772,76 +772,76 @@ Partial Public MustInherit Class _UnidadePer
 		End Property
 		''' <summary>
 		''' Columns of the tables joined with UnidadePer (ObraBlocoEtapa, UnidadeDetalhe), for the
-		''' queries that read them back with the unit.
+		''' queries that read them back with the unit: the joined table's own parameters.
 		''' </summary>
 		Public Shared ReadOnly Property Cod_obe() As UAUADODB.Parameter
 			Get
-				Return UAUADODBUtil.CriaADODBAParameter("@Cod_obe", System.Data.SqlDbType.VarChar, 20)
+				Return _ObraBlocoEtapa.Parameters.Cod_obe
 			End Get
 		End Property
 		Public Shared ReadOnly Property TipoContrato_udt() As UAUADODB.Parameter
 			Get
-				Return UAUADODBUtil.CriaADODBAParameter("@TipoContrato_udt", System.Data.SqlDbType.TinyInt, 0)
+				Return _UnidadeDetalhe.Parameters.TipoContrato_udt
 			End Get
 		End Property
 		Public Shared ReadOnly Property ReterPrimAluguel_udt() As UAUADODB.Parameter
 			Get
-				Return UAUADODBUtil.CriaADODBAParameter("@ReterPrimAluguel_udt", System.Data.SqlDbType.TinyInt, 0)
+				Return _UnidadeDetalhe.Parameters.ReterPrimAluguel_udt
 			End Get
 		End Property
 		Public Shared ReadOnly Property PorcTaxaAdm_udt() As UAUADODB.Parameter
 			Get
-				Return UAUADODBUtil.CriaADODBAParameter("@PorcTaxaAdm_udt", UAUADODB.DataTypeEnum.adDouble, 18, 6)
+				Return _UnidadeDetalhe.Parameters.PorcTaxaAdm_udt
 			End Get
 		End Property
 		Public Shared ReadOnly Property QtdeParcPrimAluguel_udt() As UAUADODB.Parameter
 			Get
-				Return UAUADODBUtil.CriaADODBAParameter("@QtdeParcPrimAluguel_udt", System.Data.SqlDbType.SmallInt, 0)
+				Return _UnidadeDetalhe.Parameters.QtdeParcPrimAluguel_udt
 			End Get
 		End Property
 		Public Shared ReadOnly Property PorcPrimAluguel_udt() As UAUADODB.Parameter
 			Get
-				Return UAUADODBUtil.CriaADODBAParameter("@PorcPrimAluguel_udt", UAUADODB.DataTypeEnum.adDouble, 5, CShort(2))
+				Return _UnidadeDetalhe.Parameters.PorcPrimAluguel_udt
 			End Get
 		End Property
 		Public Shared ReadOnly Property TipoUnidShop_udt() As UAUADODB.Parameter
 			Get
-				Return UAUADODBUtil.CriaADODBAParameter("@TipoUnidShop_udt", System.Data.SqlDbType.TinyInt, 0)
+				Return _UnidadeDetalhe.Parameters.TipoUnidShop_udt
 			End Get
 		End Property
 		Public Shared ReadOnly Property NumFatorLocal_udt() As UAUADODB.Parameter
 			Get
-				Return UAUADODBUtil.CriaADODBAParameter("@NumFatorLocal_udt", System.Data.SqlDbType.Int, 0)
+				Return _UnidadeDetalhe.Parameters.NumFatorLocal_udt
 			End Get
 		End Property
 		Public Shared ReadOnly Property NumLojaShop_udt() As UAUADODB.Parameter
 			Get
-				Return UAUADODBUtil.CriaADODBAParameter("@NumLojaShop_udt", System.Data.SqlDbType.VarChar, 10)
+				Return _UnidadeDetalhe.Parameters.NumLojaShop_udt
 			End Get
 		End Property
 		Public Shared ReadOnly Property FrenteShop_udt() As UAUADODB.Parameter
 			Get
-				Return UAUADODBUtil.CriaADODBAParameter("@FrenteShop_udt", UAUADODB.DataTypeEnum.adDouble, 11, CShort(2))
+				Return _UnidadeDetalhe.Parameters.FrenteShop_udt
 			End Get
 		End Property
 		Public Shared ReadOnly Property LarguraShop_udt() As UAUADODB.Parameter
 			Get
-				Return UAUADODBUtil.CriaADODBAParameter("@LarguraShop_udt", UAUADODB.DataTypeEnum.adDouble, 11, CShort(2))
+				Return _UnidadeDetalhe.Parameters.LarguraShop_udt
 			End Get
 		End Property
 		Public Shared ReadOnly Property ProfundShop_udt() As UAUADODB.Parameter
 			Get
-				Return UAUADODBUtil.CriaADODBAParameter("@ProfundShop_udt", UAUADODB.DataTypeEnum.adDouble, 11, CShort(2))
+				Return _UnidadeDetalhe.Parameters.ProfundShop_udt
 			End Get
 		End Property
 		Public Shared ReadOnly Property AreaUtilConstruida_udt() As UAUADODB.Parameter
 			Get
-				Return UAUADODBUtil.CriaADODBAParameter("@AreaUtilConstruida_udt", UAUADODB.DataTypeEnum.adDouble, 11, CShort(2))
+				Return _UnidadeDetalhe.Parameters.AreaUtilConstruida_udt
 			End Get
 		End Property
 		Public Shared ReadOnly Property ValorM2_udt() As UAUADODB.Parameter
 			Get
-				Return UAUADODBUtil.CriaADODBAParameter("@ValorM2_udt", UAUADODB.DataTypeEnum.adDouble, 18, CShort(6))
+				Return _UnidadeDetalhe.Parameters.ValorM2_udt
 			End Get
 		End Property
 	End Class
