@@ -344,7 +344,6 @@ namespace SqlServerStandIn
             return found;
         }
 
-        /// <summary>SELECT [DISTINCT] TOP n / TOP (n) ... becomes ... LIMIT n at the end of its query.</summary>
         /// <summary>DELETE [FROM] target FROM joined tables [WHERE ...] (T-SQL's delete through a join, which SQLite lacks):
         /// the rows of the target table that the join selects, by their rowid.</summary>
         private static List<SqlToken> DeleteJoin(List<SqlToken> t)
@@ -425,6 +424,7 @@ namespace SqlServerStandIn
             return r;
         }
 
+        /// <summary>SELECT [DISTINCT] TOP n / TOP (n) ... becomes ... LIMIT n at the end of its query.</summary>
         private static List<SqlToken> Top(List<SqlToken> t)
         {
             for (int i = 0; i < t.Count; i++)

@@ -110,6 +110,14 @@ namespace SqlServerStandIn
             return ColumnFor(name, null, new[] { value });
         }
 
+        /// <summary>T-SQL's CHARINDEX: the 1-based position of find in s from start on, 0 when absent, NULL with a NULL argument.</summary>
+        private static long? CharIndex(object find, object s, long start)
+        {
+            if (s == null || s is DBNull || find == null || find is DBNull) return null;
+            string text = ToText(s);
+            return text.IndexOf(ToText(find), (int)Math.Min(Math.Max(start - 1, 0), text.Length), StringComparison.OrdinalIgnoreCase) + 1;
+        }
+
         public static void RegisterFunctions(SqliteConnection c)
         {
             c.CreateFunction("GETDATE", () => FormatDate(DateTime.Now));
@@ -128,9 +136,8 @@ namespace SqlServerStandIn
             c.CreateFunction("TSQL_LEFT", (object s, long n) => s == null || s is DBNull ? null : Cut(ToText(s), 0, n));
             c.CreateFunction("TSQL_RIGHT", (object s, long n) => s == null || s is DBNull ? null : Right(ToText(s), n));
             c.CreateFunction("TSQL_LEN", (object s) => s == null || s is DBNull ? (long?)null : ToText(s).TrimEnd(' ').Length);
-            c.CreateFunction("CHARINDEX", (object find, object s) => s == null || s is DBNull || find == null || find is DBNull ? (long?)null : ToText(s).IndexOf(ToText(find), StringComparison.OrdinalIgnoreCase) + 1);
-            c.CreateFunction("CHARINDEX", (object find, object s, long start) => s == null || s is DBNull || find == null || find is DBNull ? (long?)null
-                : ToText(s).IndexOf(ToText(find), (int)Math.Min(Math.Max(start - 1, 0), ToText(s).Length), StringComparison.OrdinalIgnoreCase) + 1);
+            c.CreateFunction("CHARINDEX", (object find, object s) => CharIndex(find, s, 1));
+            c.CreateFunction("CHARINDEX", (object find, object s, long start) => CharIndex(find, s, start));
             c.CreateFunction("YEAR", (object d) => Part(d, t => t.Year));
             c.CreateFunction("MONTH", (object d) => Part(d, t => t.Month));
             c.CreateFunction("DAY", (object d) => Part(d, t => t.Day));
