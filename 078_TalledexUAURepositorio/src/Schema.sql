@@ -20267,3 +20267,198 @@ SELECT Empresa_plt AS Empresa_descitem, Obra_plt AS Obra_descitem, Prod_plt AS P
        Contrato_plt AS Contrato_descitem, Item_plt AS Item_descitem, Descr_plt AS Descr_descitem
 FROM PlanTotal
 WHERE ISNULL(Serv_plt, '') = '';
+-- Holidays (national by country, state by country and state, municipal by city) that the due-date
+-- calculations skip; a fixed holiday (Fixo = 1) falls on its day and month every year.
+CREATE TABLE [FeriadoNacional] (
+    [CodNacao_FerNac] VARCHAR(5),
+    [DataFeriado_FerNac] DATETIME,
+    [Fixo_FerNac] TINYINT,
+    PRIMARY KEY ([CodNacao_FerNac], [DataFeriado_FerNac])
+);
+CREATE TABLE [FeriadoEstadual] (
+    [CodNacao_FerEst] VARCHAR(5),
+    [DescUf_FerEst] VARCHAR(5),
+    [DataFeriado_FerEst] DATETIME,
+    [Fixo_FerEst] TINYINT,
+    PRIMARY KEY ([CodNacao_FerEst], [DescUf_FerEst], [DataFeriado_FerEst])
+);
+CREATE TABLE [FeriadoMunicipal] (
+    [NumCid_FerMun] INT,
+    [DataFeriado_FerMun] DATETIME,
+    [Fixo_FerMun] TINYINT,
+    PRIMARY KEY ([NumCid_FerMun], [DataFeriado_FerMun])
+);
+-- The electronic payment types and forms of each bank (CNAB), and the forms each type is linked to.
+CREATE TABLE [TipoPagamentoEletronico] (
+    [Num_tpe] BIGINT,
+    [NumBanco_tpe] INT,
+    [CodTipo_tpe] VARCHAR(15),
+    [DescricaoTipo_tpe] VARCHAR(100),
+    [AtInat_tpe] BIT,
+    PRIMARY KEY ([Num_tpe])
+);
+CREATE TABLE [FormaPagamentoEletronico] (
+    [Num_fpe] BIGINT,
+    [NumBanco_fpe] INT,
+    [CodForma_fpe] VARCHAR(15),
+    [DescricaoForma_fpe] VARCHAR(100),
+    [AtInat_fpe] BIT,
+    PRIMARY KEY ([Num_fpe])
+);
+CREATE TABLE [TipoFormaPagamentoEletronico] (
+    [Numtpe_tfpe] BIGINT,
+    [Numfpe_tfpe] BIGINT,
+    PRIMARY KEY ([Numtpe_tfpe], [Numfpe_tfpe])
+);
+CREATE TABLE [PropostaComissaoParcelamento] (
+    [NumProp_pcp] INT,
+    [NumPcs_pcp] INT,
+    [NumParcel_pcp] INT,
+    [PorcentRec_pcp] NUMERIC(18,6),
+    [PorcentParcCom_pcp] NUMERIC(18,6),
+    [FormaLiberacao_pcp] TINYINT,
+    [NumParcelaProposta_pcp] INT,
+    [TipoPar_pcp] VARCHAR(3),
+    [CodigoStatusEscritura_pcp] INT,
+    [ParcelamentoAut_pcp] TINYINT,
+    PRIMARY KEY ([NumParcel_pcp], [NumPcs_pcp], [NumProp_pcp])
+);
+-- The parts of the income statement (DRE) of a mask and year, their groups and the accounts of each group.
+CREATE TABLE [DRE] (
+    [NumMsc_dre] SMALLINT,
+    [Ano_dre] SMALLINT,
+    [Parte_dre] SMALLINT,
+    [DescParte_dre] VARCHAR(100),
+    [TipoCalculo_dre] TINYINT,
+    [Ordem_dre] SMALLINT,
+    [UsarSinalSaldo_dre] TINYINT,
+    [DataCad_dre] DATETIME,
+    [UsrCad_dre] VARCHAR(8),
+    PRIMARY KEY ([NumMsc_dre], [Ano_dre], [Parte_dre])
+);
+CREATE TABLE [DREGrupo] (
+    [NumMsc_dreg] SMALLINT,
+    [Ano_dreg] SMALLINT,
+    [Parte_dreg] SMALLINT,
+    [Grupo_dreg] VARCHAR(25),
+    [Desc_dreg] VARCHAR(100),
+    [Ordem_dreg] SMALLINT,
+    [DataCad_dreg] DATETIME,
+    [UsrCad_dreg] VARCHAR(8),
+    PRIMARY KEY ([NumMsc_dreg], [Ano_dreg], [Parte_dreg], [Grupo_dreg])
+);
+CREATE TABLE [DREConta] (
+    [NumMsc_drec] SMALLINT,
+    [Ano_drec] SMALLINT,
+    [Conta_drec] VARCHAR(25),
+    [Parte_drec] SMALLINT,
+    [Grupo_drec] VARCHAR(25),
+    [DataCad_drec] DATETIME,
+    [UsrCad_drec] VARCHAR(8),
+    PRIMARY KEY ([NumMsc_drec], [Ano_drec], [Conta_drec], [Parte_drec], [Grupo_drec])
+);
+-- The groups of the balance sheet of a mask and year (Tipo 1: assets, 2: liabilities) and the accounts of each group.
+CREATE TABLE [BalancoGrupo] (
+    [NumMsc_balg] SMALLINT,
+    [Ano_balg] SMALLINT,
+    [Tipo_balg] TINYINT,
+    [Grupo_balg] VARCHAR(25),
+    [Desc_balg] VARCHAR(100),
+    [TipoGrupo_balg] SMALLINT,
+    [Ordem_balg] SMALLINT,
+    [UsrCad_balg] VARCHAR(8),
+    [DataCad_balg] DATETIME,
+    PRIMARY KEY ([NumMsc_balg], [Ano_balg], [Tipo_balg], [Grupo_balg])
+);
+CREATE TABLE [BalancoConta] (
+    [NumMsc_balc] SMALLINT,
+    [Ano_balc] SMALLINT,
+    [Tipo_balc] TINYINT,
+    [Grupo_balc] VARCHAR(25),
+    [Conta_balc] VARCHAR(25),
+    [UsrCad_balc] VARCHAR(8),
+    [DataCad_balc] DATETIME,
+    PRIMARY KEY ([NumMsc_balc], [Ano_balc], [Tipo_balc], [Grupo_balc], [Conta_balc])
+);
+-- The payment processes, open (Dados_Proc) and paid (ContasPagas), one row each.
+CREATE VIEW [vwDadosProc] AS
+SELECT Empresa_proc AS Empresa_dproc, Obra_Proc AS Obra_dproc, Num_Proc AS NumProc_dproc, CodForn_Proc AS CodForn_dproc,
+       Data_Proc AS DataProc_dproc, NumCot_Proc AS NumCot_dproc, TipoDoc_Proc AS TipoProc_dproc, CodMed_Proc AS CodMed_dproc,
+       Contrato_Proc AS Contrato_dproc, OrdemCompra_Proc AS NumOc_dproc
+FROM Dados_Proc
+UNION
+SELECT Empresa_pag, ObraProc_Pag, NumProc_Pag, CodForn_Pag, DataProc_Pag, NumCot_Pag, TipoProc_Pag, CodMed_Pag,
+       Contrato_Pag, OrdemCompra_Pag
+FROM ContasPagas
+WHERE Status_Pag = 1;
+-- The works of a list of 'empresa|obra' pairs separated by @Separador ('1|OB01,2|OB02').
+CREATE FUNCTION [fn_ListEmpObr] (@Lista VARCHAR(MAX), @Separador VARCHAR(1))
+RETURNS TABLE AS RETURN (
+    SELECT CAST(LEFT(value, CHARINDEX('|', value) - 1) AS INT) AS Empresa,
+           SUBSTRING(value, CHARINDEX('|', value) + 1, LEN(value)) AS Obra
+    FROM STRING_SPLIT(@Lista, @Separador)
+    WHERE CHARINDEX('|', value) > 0
+);
+-- The slips of a list of 'banco|seunumero' pairs separated by @Separador ('1|100,2|200,').
+CREATE FUNCTION [fn_ListBancoSeuNumero] (@Lista VARCHAR(MAX), @Separador VARCHAR(1))
+RETURNS TABLE AS RETURN (
+    SELECT CAST(LEFT(value, CHARINDEX('|', value) - 1) AS INT) AS Banco,
+           CAST(SUBSTRING(value, CHARINDEX('|', value) + 1, LEN(value)) AS BIGINT) AS SeuNumero
+    FROM STRING_SPLIT(@Lista, @Separador)
+    WHERE CHARINDEX('|', value) > 0
+);
+-- The balance of each account of a mask and year: the entries (LancFiscal) of the account and of the accounts
+-- under it, credits less debits, of the companies in @Empresas (codes separated by commas) and of the works in
+-- @EmpresaObra ('empresa|obra' pairs separated by commas; empty: all). SaldoNN is the balance at the end of
+-- month NN (00: before the year), up to month @Mes; CredNN and DebNN are the month's credits and debits.
+CREATE FUNCTION [Fn_PlanoDeContasAnual] (@NumMsc SMALLINT, @Empresas VARCHAR(MAX), @Ano SMALLINT, @Mes TINYINT, @EmpresaObra VARCHAR(MAX))
+RETURNS TABLE AS RETURN (
+    SELECT NumMsc_plc, Ano_plc, Conta_plc, Tipo_plc,
+           SUM(CASE WHEN Mes = 0 THEN Valor ELSE 0 END) AS Saldo00,
+           SUM(CASE WHEN Mes <= 1 AND Mes <= @Mes THEN Valor ELSE 0 END) AS Saldo01,
+           SUM(CASE WHEN Mes <= 2 AND Mes <= @Mes THEN Valor ELSE 0 END) AS Saldo02,
+           SUM(CASE WHEN Mes <= 3 AND Mes <= @Mes THEN Valor ELSE 0 END) AS Saldo03,
+           SUM(CASE WHEN Mes <= 4 AND Mes <= @Mes THEN Valor ELSE 0 END) AS Saldo04,
+           SUM(CASE WHEN Mes <= 5 AND Mes <= @Mes THEN Valor ELSE 0 END) AS Saldo05,
+           SUM(CASE WHEN Mes <= 6 AND Mes <= @Mes THEN Valor ELSE 0 END) AS Saldo06,
+           SUM(CASE WHEN Mes <= 7 AND Mes <= @Mes THEN Valor ELSE 0 END) AS Saldo07,
+           SUM(CASE WHEN Mes <= 8 AND Mes <= @Mes THEN Valor ELSE 0 END) AS Saldo08,
+           SUM(CASE WHEN Mes <= 9 AND Mes <= @Mes THEN Valor ELSE 0 END) AS Saldo09,
+           SUM(CASE WHEN Mes <= 10 AND Mes <= @Mes THEN Valor ELSE 0 END) AS Saldo10,
+           SUM(CASE WHEN Mes <= 11 AND Mes <= @Mes THEN Valor ELSE 0 END) AS Saldo11,
+           SUM(CASE WHEN Mes <= 12 AND Mes <= @Mes THEN Valor ELSE 0 END) AS Saldo12,
+           SUM(CASE WHEN Mes = 1 AND Mes <= @Mes AND Valor > 0 THEN Valor ELSE 0 END) AS Cred01,
+           SUM(CASE WHEN Mes = 2 AND Mes <= @Mes AND Valor > 0 THEN Valor ELSE 0 END) AS Cred02,
+           SUM(CASE WHEN Mes = 3 AND Mes <= @Mes AND Valor > 0 THEN Valor ELSE 0 END) AS Cred03,
+           SUM(CASE WHEN Mes = 4 AND Mes <= @Mes AND Valor > 0 THEN Valor ELSE 0 END) AS Cred04,
+           SUM(CASE WHEN Mes = 5 AND Mes <= @Mes AND Valor > 0 THEN Valor ELSE 0 END) AS Cred05,
+           SUM(CASE WHEN Mes = 6 AND Mes <= @Mes AND Valor > 0 THEN Valor ELSE 0 END) AS Cred06,
+           SUM(CASE WHEN Mes = 7 AND Mes <= @Mes AND Valor > 0 THEN Valor ELSE 0 END) AS Cred07,
+           SUM(CASE WHEN Mes = 8 AND Mes <= @Mes AND Valor > 0 THEN Valor ELSE 0 END) AS Cred08,
+           SUM(CASE WHEN Mes = 9 AND Mes <= @Mes AND Valor > 0 THEN Valor ELSE 0 END) AS Cred09,
+           SUM(CASE WHEN Mes = 10 AND Mes <= @Mes AND Valor > 0 THEN Valor ELSE 0 END) AS Cred10,
+           SUM(CASE WHEN Mes = 11 AND Mes <= @Mes AND Valor > 0 THEN Valor ELSE 0 END) AS Cred11,
+           SUM(CASE WHEN Mes = 12 AND Mes <= @Mes AND Valor > 0 THEN Valor ELSE 0 END) AS Cred12,
+           SUM(CASE WHEN Mes = 1 AND Mes <= @Mes AND Valor < 0 THEN -Valor ELSE 0 END) AS Deb01,
+           SUM(CASE WHEN Mes = 2 AND Mes <= @Mes AND Valor < 0 THEN -Valor ELSE 0 END) AS Deb02,
+           SUM(CASE WHEN Mes = 3 AND Mes <= @Mes AND Valor < 0 THEN -Valor ELSE 0 END) AS Deb03,
+           SUM(CASE WHEN Mes = 4 AND Mes <= @Mes AND Valor < 0 THEN -Valor ELSE 0 END) AS Deb04,
+           SUM(CASE WHEN Mes = 5 AND Mes <= @Mes AND Valor < 0 THEN -Valor ELSE 0 END) AS Deb05,
+           SUM(CASE WHEN Mes = 6 AND Mes <= @Mes AND Valor < 0 THEN -Valor ELSE 0 END) AS Deb06,
+           SUM(CASE WHEN Mes = 7 AND Mes <= @Mes AND Valor < 0 THEN -Valor ELSE 0 END) AS Deb07,
+           SUM(CASE WHEN Mes = 8 AND Mes <= @Mes AND Valor < 0 THEN -Valor ELSE 0 END) AS Deb08,
+           SUM(CASE WHEN Mes = 9 AND Mes <= @Mes AND Valor < 0 THEN -Valor ELSE 0 END) AS Deb09,
+           SUM(CASE WHEN Mes = 10 AND Mes <= @Mes AND Valor < 0 THEN -Valor ELSE 0 END) AS Deb10,
+           SUM(CASE WHEN Mes = 11 AND Mes <= @Mes AND Valor < 0 THEN -Valor ELSE 0 END) AS Deb11,
+           SUM(CASE WHEN Mes = 12 AND Mes <= @Mes AND Valor < 0 THEN -Valor ELSE 0 END) AS Deb12
+    FROM PlanoContas
+    LEFT JOIN (SELECT Conta_lf, CASE WHEN Acao_lf = 'D' THEN -Valor_lf ELSE Valor_lf END AS Valor,
+                      CASE WHEN YEAR(Data_lf) < @Ano THEN 0 ELSE MONTH(Data_lf) END AS Mes
+               FROM LancFiscal
+               WHERE NumMsc_lf = @NumMsc AND Ano_lf = @Ano
+                 AND Empresa_lf IN (SELECT value FROM STRING_SPLIT(@Empresas, ','))
+                 AND (@EmpresaObra = '' OR EXISTS (SELECT 1 FROM fn_ListEmpObr(@EmpresaObra, ',') WHERE Empresa = Empresa_lf AND Obra = Obra_lf))) AS Lanc
+           ON Lanc.Conta_lf = Conta_plc OR Lanc.Conta_lf LIKE Conta_plc + '.%'
+    WHERE NumMsc_plc = @NumMsc AND Ano_plc = @Ano
+    GROUP BY NumMsc_plc, Ano_plc, Conta_plc, Tipo_plc
+);

@@ -23,6 +23,7 @@ namespace SqlServerStandIn
         /// <summary>Runs a T-SQL script (batches split by GO lines); a table that is already there is kept.</summary>
         public void LoadSchema(string script)
         {
+            TableFunctions.DefineAll(script);
             using (var s = Open())
             {
                 foreach (string batch in Regex.Split(script, @"^\s*GO\s*;?\s*$", RegexOptions.Multiline | RegexOptions.IgnoreCase))
@@ -226,6 +227,7 @@ namespace SqlServerStandIn
             if (first.Is("COMMIT")) { Commit(output); return; }
             if (first.Is("ROLLBACK")) { Rollback(output); return; }
             if (first.Is("BEGIN") || first.Is("END") || first.Is("PRINT") || first.Is("USE") || first.Is("SAVE")) return;
+            if (first.Is("CREATE") && TableFunctions.Define(s)) return;
             if (first.Is("EXEC") || first.Is("EXECUTE"))
             {
                 int at = s.Count > 3 && s[1].Kind == TokenKind.Variable && s[2].IsSymbol("=") ? 3 : 1;

@@ -169,7 +169,7 @@ namespace SqlServerStandIn
         /// <summary>Rewrites one T-SQL statement into SQLite's dialect.</summary>
         public static string Rewrite(List<SqlToken> input, Func<string, object> variable, bool dayFirst)
         {
-            var tokens = Normalize(input);
+            var tokens = Normalize(TableFunctions.Expand(input));
             for (int i = 0; i < tokens.Count; i++)
             {
                 // A date written as text ('12/31/2024', after SET DATEFORMAT dmy '31/12/2024') is kept as this stand-in stores dates.

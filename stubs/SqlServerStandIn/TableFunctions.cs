@@ -1,0 +1,136 @@
+// Stands in for SQL Server's inline table-valued functions: CREATE FUNCTION name (@p type, ...) RETURNS TABLE AS RETURN (query)
+// keeps the definition, and where a query names the function with its arguments, its query stands there as a subquery with the
+// arguments in place of the parameters. STRING_SPLIT(text, separator), SQL Server's own, is one of them (column value).
+using System;
+using System.Collections.Concurrent;
+using System.Collections.Generic;
+
+namespace SqlServerStandIn
+{
+    internal static class TableFunctions
+    {
+        private sealed class Definition
+        {
+            public List<string> Parameters;
+            public List<SqlToken> Body;
+        }
+
+        private static readonly ConcurrentDictionary<string, Definition> Defined = new ConcurrentDictionary<string, Definition>(StringComparer.OrdinalIgnoreCase);
+
+        private static readonly HashSet<string> NoAlias = new HashSet<string>(StringComparer.OrdinalIgnoreCase)
+        {
+            "ON", "WHERE", "INNER", "LEFT", "RIGHT", "FULL", "CROSS", "OUTER", "JOIN", "GROUP", "ORDER", "UNION", "EXCEPT",
+            "INTERSECT", "HAVING", "OPTION", "FOR", "WITH", "AND", "OR", "SELECT", "INSERT", "UPDATE", "DELETE", "SET"
+        };
+
+        static TableFunctions()
+        {
+            // STRING_SPLIT: the parts of @text between the separators, by a recursive query over what is left to split.
+            Defined["STRING_SPLIT"] = new Definition
+            {
+                Parameters = new List<string> { "@text", "@separator" },
+                Body = SqlRewriter.Tokenize("WITH RECURSIVE tsql_split(value, rest) AS (SELECT NULL, '' || @text || @separator UNION ALL "
+                    + "SELECT substr(rest, 1, instr(rest, @separator) - 1), substr(rest, instr(rest, @separator) + length(@separator)) FROM tsql_split WHERE rest <> '') "
+                    + "SELECT value FROM tsql_split WHERE value IS NOT NULL")
+            };
+        }
+
+        /// <summary>The inline table-valued functions a script (the schema) creates, kept before it runs.</summary>
+        public static void DefineAll(string script)
+        {
+            foreach (var statement in SqlRewriter.Split(SqlRewriter.Tokenize(script)))
+                if (statement[0].Is("CREATE")) Define(statement);
+        }
+
+        /// <summary>CREATE [OR ALTER] FUNCTION name (...) RETURNS TABLE AS RETURN (query): keeps it and answers true.</summary>
+        public static bool Define(List<SqlToken> s)
+        {
+            int i = 1;
+            if (i + 1 < s.Count && s[i].Is("OR") && s[i + 1].Is("ALTER")) i += 2;
+            if (i + 2 >= s.Count || !s[i].Is("FUNCTION")) return false;
+            i++;
+            if (i + 2 < s.Count && s[i + 1].IsSymbol(".")) i += 2; // dbo.name
+            string name = s[i++].Text;
+            var parameters = new List<string>();
+            if (i < s.Count && s[i].IsSymbol("("))
+            {
+                int close = Close(s, i);
+                for (int j = i + 1; j < close; j++)
+                    if (s[j].Kind == TokenKind.Variable && (s[j - 1].IsSymbol("(") || s[j - 1].IsSymbol(","))) parameters.Add(s[j].Text);
+                i = close + 1;
+            }
+            if (i + 3 >= s.Count || !s[i].Is("RETURNS") || !s[i + 1].Is("TABLE") || !s[i + 2].Is("AS") || !s[i + 3].Is("RETURN")) return false;
+            var body = s.GetRange(i + 4, s.Count - i - 4);
+            if (body.Count > 0 && body[0].IsSymbol("(") && Close(body, 0) == body.Count - 1) body = body.GetRange(1, body.Count - 2);
+            Defined[name] = new Definition { Parameters = parameters, Body = body };
+            return true;
+        }
+
+        /// <summary>Each call of a kept function, [dbo.]name(arguments) [AS alias], becomes (its query) alias.</summary>
+        public static List<SqlToken> Expand(List<SqlToken> t)
+        {
+            return Expand(t, 0);
+        }
+
+        private static List<SqlToken> Expand(List<SqlToken> t, int level)
+        {
+            Definition definition;
+            var r = new List<SqlToken>();
+            for (int i = 0; i < t.Count; i++)
+            {
+                if (level > 16 || (t[i].Kind != TokenKind.Word && t[i].Kind != TokenKind.Name) || i + 1 >= t.Count || !t[i + 1].IsSymbol("(")
+                    || !Defined.TryGetValue(t[i].Text, out definition))
+                {
+                    r.Add(t[i]);
+                    continue;
+                }
+                if (r.Count > 1 && r[r.Count - 1].IsSymbol(".") && r[r.Count - 2].Text.Equals("dbo", StringComparison.OrdinalIgnoreCase)) r.RemoveRange(r.Count - 2, 2);
+                int close = Close(t, i + 1);
+                var arguments = Arguments(t, i + 2, close);
+                var body = new List<SqlToken>();
+                foreach (var x in definition.Body)
+                {
+                    int at = x.Kind == TokenKind.Variable ? definition.Parameters.FindIndex(p => p.Equals(x.Text, StringComparison.OrdinalIgnoreCase)) : -1;
+                    if (at < 0) { body.Add(x); continue; }
+                    body.Add(new SqlToken(TokenKind.Symbol, "("));
+                    if (at < arguments.Count && arguments[at].Count > 0) body.AddRange(arguments[at]);
+                    else body.Add(new SqlToken(TokenKind.Word, "NULL"));
+                    body.Add(new SqlToken(TokenKind.Symbol, ")"));
+                }
+                r.Add(new SqlToken(TokenKind.Symbol, "("));
+                r.AddRange(Expand(body, level + 1));
+                r.Add(new SqlToken(TokenKind.Symbol, ")"));
+                var next = close + 1 < t.Count ? t[close + 1] : null;
+                bool aliased = next != null && (next.Is("AS") || next.Kind == TokenKind.Name || (next.Kind == TokenKind.Word && !NoAlias.Contains(next.Text)));
+                if (!aliased) r.Add(new SqlToken(TokenKind.Word, t[i].Text));
+                i = close;
+            }
+            return r;
+        }
+
+        private static int Close(List<SqlToken> t, int open)
+        {
+            int depth = 0;
+            for (int i = open; i < t.Count; i++)
+            {
+                if (t[i].IsSymbol("(")) depth++;
+                else if (t[i].IsSymbol(")") && --depth == 0) return i;
+            }
+            return t.Count - 1;
+        }
+
+        private static List<List<SqlToken>> Arguments(List<SqlToken> t, int from, int to)
+        {
+            var args = new List<List<SqlToken>> { new List<SqlToken>() };
+            int depth = 0;
+            for (int i = from; i < to; i++)
+            {
+                if (t[i].IsSymbol("(")) depth++;
+                else if (t[i].IsSymbol(")")) depth--;
+                if (depth == 0 && t[i].IsSymbol(",")) { args.Add(new List<SqlToken>()); continue; }
+                args[args.Count - 1].Add(t[i]);
+            }
+            return args;
+        }
+    }
+}
