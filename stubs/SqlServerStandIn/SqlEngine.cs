@@ -57,6 +57,12 @@ namespace SqlServerStandIn
             _db = new SqliteConnection(connectionString);
             _db.Open();
             SqlValues.RegisterFunctions(_db);
+            // INFORMATION_SCHEMA.COLUMNS: the columns of the database's tables and views, from SQLite's catalogue.
+            Run("CREATE TEMP VIEW IF NOT EXISTS \"INFORMATION_SCHEMA.COLUMNS\" AS SELECT 'dbo' AS TABLE_SCHEMA, m.name AS TABLE_NAME, p.name AS COLUMN_NAME, "
+                + "p.cid + 1 AS ORDINAL_POSITION, CASE WHEN p.\"notnull\" = 1 OR p.pk > 0 THEN 'NO' ELSE 'YES' END AS IS_NULLABLE, "
+                + "TSQL_COLUMNTYPE(p.type, 'DATA_TYPE') AS DATA_TYPE, TSQL_COLUMNTYPE(p.type, 'CHARACTER_MAXIMUM_LENGTH') AS CHARACTER_MAXIMUM_LENGTH, "
+                + "TSQL_COLUMNTYPE(p.type, 'NUMERIC_PRECISION') AS NUMERIC_PRECISION, TSQL_COLUMNTYPE(p.type, 'NUMERIC_SCALE') AS NUMERIC_SCALE "
+                + "FROM main.sqlite_master AS m JOIN pragma_table_info(m.name) AS p WHERE m.type IN ('table', 'view') AND m.name NOT LIKE 'sqlite!_%' ESCAPE '!'");
         }
 
         public void Dispose() { _db.Dispose(); }

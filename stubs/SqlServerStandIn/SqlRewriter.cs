@@ -200,8 +200,21 @@ namespace SqlServerStandIn
                 tokens.Insert(1, new SqlToken(TokenKind.Word, "TEMP"));
             for (int i = 0; i < tokens.Count; i++)
                 if (tokens[i].Kind == TokenKind.Word && tokens[i].Text.StartsWith("#")) tokens[i] = new SqlToken(TokenKind.Name, tokens[i].Text);
+            if (tokens.Count > 4 && tokens[0].Is("CREATE") && tokens[1].Is("VIEW"))
+            {
+                // CREATE VIEW v AS ( SELECT ... ): SQLite takes the query without the parentheses.
+                int asAt = tokens.FindIndex(x => x.Is("AS"));
+                if (asAt > 0 && asAt + 1 < tokens.Count && tokens[asAt + 1].IsSymbol("(") && Close(tokens, asAt + 1) == tokens.Count - 1)
+                {
+                    tokens.RemoveAt(tokens.Count - 1);
+                    tokens.RemoveAt(asAt + 1);
+                }
+            }
             tokens = DeleteJoin(tokens);
+            tokens = UpdateJoin(tokens);
+            tokens = Apply(tokens);
             tokens = EqualsAliases(tokens);
+            tokens = ForXml(tokens);
             tokens = Top(tokens);
             tokens = Output(tokens);
             tokens = OffsetFetch(tokens);
@@ -248,10 +261,12 @@ namespace SqlServerStandIn
                     i = Close(t, k.IsSymbol("(") ? i : i + 1);
                     continue;
                 }
-                // Schema names: dbo.Table, Base.dbo.Table, Base..Table.
+                // Schema names: dbo.Table, Base.dbo.Table, Base..Table; INFORMATION_SCHEMA.X is the view "INFORMATION_SCHEMA.X" each session has.
                 if ((k.Kind == TokenKind.Word || k.Kind == TokenKind.Name) && i + 2 < t.Count && t[i + 1].IsSymbol("."))
                 {
                     if (k.Text.Equals("dbo", StringComparison.OrdinalIgnoreCase)) { i++; continue; }
+                    if (k.Text.Equals("INFORMATION_SCHEMA", StringComparison.OrdinalIgnoreCase)) { r.Add(new SqlToken(TokenKind.Name, "INFORMATION_SCHEMA." + t[i + 2].Text.ToUpperInvariant())); i += 2; continue; }
+                    if (i + 3 < t.Count && t[i + 2].Text.Equals("INFORMATION_SCHEMA", StringComparison.OrdinalIgnoreCase) && t[i + 3].IsSymbol(".")) { i++; continue; }
                     if (t[i + 2].IsSymbol(".") || (i + 4 < t.Count && t[i + 3].IsSymbol(".") && t[i + 2].Text.Equals("dbo", StringComparison.OrdinalIgnoreCase)))
                     {
                         i += t[i + 2].IsSymbol(".") ? 2 : 3;
@@ -355,7 +370,21 @@ namespace SqlServerStandIn
             var target = t[i];
             var rest = t.GetRange(i + 2, t.Count - i - 2);
             // The target may be an alias that the joined tables give: "DELETE t FROM Tabela AS t JOIN ...".
+            bool named;
+            var table = JoinedTable(rest, target, out named);
+            var r = new List<SqlToken> { t[0], new SqlToken(TokenKind.Word, "FROM"), table, new SqlToken(TokenKind.Word, "WHERE"), new SqlToken(TokenKind.Word, "rowid"),
+                new SqlToken(TokenKind.Word, "IN"), Sym("("), new SqlToken(TokenKind.Word, "SELECT"), target, Sym("."), new SqlToken(TokenKind.Word, "rowid"), new SqlToken(TokenKind.Word, "FROM") };
+            r.AddRange(rest);
+            r.Add(Sym(")"));
+            return r;
+        }
+
+        /// <summary>The table that the target of a DELETE/UPDATE through a join names: the target itself, or the table it is the alias of
+        /// among the joined tables (rest); named tells whether the joined tables name the target at all.</summary>
+        private static SqlToken JoinedTable(List<SqlToken> rest, SqlToken target, out bool named)
+        {
             var table = target;
+            named = false;
             for (int k = 0, depth = 0; k < rest.Count; k++)
             {
                 if (rest[k].IsSymbol("(")) depth++;
@@ -364,13 +393,152 @@ namespace SqlServerStandIn
                 int before = k > 0 && rest[k - 1].Is("AS") ? k - 2 : k - 1;
                 bool tableStarts = before == 0 || (before > 0 && (rest[before - 1].Is("JOIN") || rest[before - 1].Is("FROM") || rest[before - 1].IsSymbol(",")));
                 if (before >= 0 && tableStarts && (rest[before].Kind == TokenKind.Word || rest[before].Kind == TokenKind.Name)) table = rest[before];
+                named = true;
                 break;
             }
-            var r = new List<SqlToken> { t[0], new SqlToken(TokenKind.Word, "FROM"), table, new SqlToken(TokenKind.Word, "WHERE"), new SqlToken(TokenKind.Word, "rowid"),
-                new SqlToken(TokenKind.Word, "IN"), Sym("("), new SqlToken(TokenKind.Word, "SELECT"), target, Sym("."), new SqlToken(TokenKind.Word, "rowid"), new SqlToken(TokenKind.Word, "FROM") };
-            r.AddRange(rest);
+            return table;
+        }
+
+        /// <summary>UPDATE target SET [target.]column = value, ... [FROM joined tables] [WHERE ...]: SQLite takes no table name before a SET
+        /// column, and its UPDATE ... FROM joins the target to the FROM tables instead of finding it among them, as T-SQL does. The joined
+        /// rows become a subquery that hands over the target's rowid and the new values.</summary>
+        private static List<SqlToken> UpdateJoin(List<SqlToken> t)
+        {
+            if (t.Count < 4 || !t[0].Is("UPDATE") || !t[2].Is("SET")) return t;
+            int depth = 0, end = t.Count;
+            for (int i = 3; i < t.Count && end == t.Count; i++)
+            {
+                if (t[i].IsSymbol("(")) depth++;
+                else if (t[i].IsSymbol(")")) depth--;
+                else if (depth == 0 && (t[i].Is("FROM") || t[i].Is("WHERE"))) end = i;
+            }
+            var sets = Arguments(t, 3, end);
+            if (sets.Any(a => a.FindIndex(x => x.IsSymbol("=")) < 1)) return t;
+            bool join = end < t.Count && t[end].Is("FROM");
+            var target = t[1];
+            bool named = false;
+            var table = join ? JoinedTable(t.GetRange(end + 1, t.Count - end - 1), target, out named) : target;
+            var r = new List<SqlToken> { t[0], table, t[2] };
+            var select = new List<SqlToken> { new SqlToken(TokenKind.Word, "SELECT"), target, Sym("."), new SqlToken(TokenKind.Word, "rowid"), new SqlToken(TokenKind.Word, "AS"), new SqlToken(TokenKind.Name, "__rid") };
+            for (int n = 0; n < sets.Count; n++)
+            {
+                int eq = sets[n].FindIndex(x => x.IsSymbol("="));
+                if (n > 0) r.Add(Sym(","));
+                r.Add(sets[n][eq - 1]);
+                r.Add(Sym("="));
+                var value = sets[n].GetRange(eq + 1, sets[n].Count - eq - 1);
+                if (!join) { r.AddRange(value); continue; }
+                r.AddRange(new[] { new SqlToken(TokenKind.Name, "__u"), Sym("."), new SqlToken(TokenKind.Name, "v" + n) });
+                select.Add(Sym(","));
+                select.AddRange(value);
+                select.Add(new SqlToken(TokenKind.Word, "AS"));
+                select.Add(new SqlToken(TokenKind.Name, "v" + n));
+            }
+            if (!join)
+            {
+                r.AddRange(t.GetRange(end, t.Count - end));
+                return r;
+            }
+            select.Add(t[end]);
+            if (!named) { select.Add(table); select.Add(Sym(",")); }
+            select.AddRange(t.GetRange(end + 1, t.Count - end - 1));
+            r.Add(new SqlToken(TokenKind.Word, "FROM"));
+            r.Add(Sym("("));
+            r.AddRange(select);
             r.Add(Sym(")"));
+            r.AddRange(new[] { new SqlToken(TokenKind.Word, "AS"), new SqlToken(TokenKind.Name, "__u"), new SqlToken(TokenKind.Word, "WHERE"), table, Sym("."),
+                new SqlToken(TokenKind.Word, "rowid"), Sym("="), new SqlToken(TokenKind.Name, "__u"), Sym("."), new SqlToken(TokenKind.Name, "__rid") });
             return r;
+        }
+
+        /// <summary>CROSS APPLY / OUTER APPLY (subquery) alias, over a subquery that doesn't refer to the tables before it: an inner or
+        /// left join of it on every row.</summary>
+        private static List<SqlToken> Apply(List<SqlToken> t)
+        {
+            for (int i = 0; i + 2 < t.Count; i++)
+            {
+                if (!((t[i].Is("CROSS") || t[i].Is("OUTER")) && t[i + 1].Is("APPLY") && t[i + 2].IsSymbol("("))) continue;
+                int at = Close(t, i + 2) + 1;
+                if (at < t.Count && t[at].Is("AS")) at++;
+                if (at < t.Count && (t[at].Kind == TokenKind.Word || t[at].Kind == TokenKind.Name)) at++;
+                t = new List<SqlToken>(t);
+                t.InsertRange(at, Tokenize("ON 1 = 1"));
+                t[i] = new SqlToken(TokenKind.Word, t[i].Is("OUTER") ? "LEFT" : "INNER");
+                t[i + 1] = new SqlToken(TokenKind.Word, "JOIN");
+            }
+            return t;
+        }
+
+        /// <summary>(SELECT items FROM ... FOR XML PATH('x')) (T-SQL's way of joining rows into one text): each row's items as FOR XML
+        /// writes them (a named item in its element, text escaped, each row in an element x unless x is ''), joined by group_concat;
+        /// with ", TYPE).value(...)" the text itself, unescaped.</summary>
+        private static List<SqlToken> ForXml(List<SqlToken> t)
+        {
+            for (int i = 0; i + 2 < t.Count; i++)
+            {
+                if (!(t[i].Is("FOR") && t[i + 1].Is("XML") && t[i + 2].Is("PATH"))) continue;
+                int open = i, depth = 0;
+                for (; open >= 0; open--)
+                {
+                    if (t[open].IsSymbol(")")) depth++;
+                    else if (t[open].IsSymbol("(") && depth-- == 0) break;
+                }
+                if (open < 0 || !t[open + 1].Is("SELECT")) continue;
+                int close = Close(t, open), pathClose = i + 2;
+                string row = "row";
+                if (i + 3 < t.Count && t[i + 3].IsSymbol("("))
+                {
+                    pathClose = Close(t, i + 3);
+                    row = pathClose == i + 5 ? t[i + 4].Text : "";
+                }
+                int end = close + 1;
+                bool typed = pathClose + 2 < close && t[pathClose + 1].IsSymbol(",") && t[pathClose + 2].Is("TYPE")
+                    && close + 3 < t.Count && t[close + 1].IsSymbol(".") && t[close + 2].Is("value") && t[close + 3].IsSymbol("(");
+                if (typed) end = Close(t, close + 3) + 1;
+                int items = open + 2;
+                if (t[items].Is("DISTINCT") || t[items].Is("ALL")) items++;
+                if (t[items].Is("TOP")) items = t[items + 1].IsSymbol("(") ? Close(t, items + 1) + 1 : items + 2;
+                int from = items;
+                for (depth = 0; from < i; from++)
+                {
+                    if (t[from].IsSymbol("(")) depth++;
+                    else if (t[from].IsSymbol(")")) depth--;
+                    else if (depth == 0 && t[from].Is("FROM")) break;
+                }
+                var text = new List<SqlToken>();
+                if (!typed && row.Length > 0) text.AddRange(new[] { new SqlToken(TokenKind.String, "<" + row + ">"), Sym("||") });
+                foreach (var item in Arguments(t, items, from))
+                {
+                    string name = null;
+                    var value = item;
+                    if (item.Count > 2 && item[item.Count - 2].Is("AS")) { name = item[item.Count - 1].Text; value = item.GetRange(0, item.Count - 2); }
+                    else if ((item.Count == 1 || (item.Count == 3 && item[1].IsSymbol("."))) && (item[item.Count - 1].Kind == TokenKind.Word || item[item.Count - 1].Kind == TokenKind.Name))
+                        name = item[item.Count - 1].Text; // a column is written in an element of its name
+                    if (typed || name == "*" || name == "text()") name = null;
+                    if (text.Count > 0 && !text[text.Count - 1].IsSymbol("||")) text.Add(Sym("||"));
+                    text.AddRange(new[] { new SqlToken(TokenKind.Word, "IFNULL"), Sym("(") });
+                    if (name != null) text.AddRange(new[] { new SqlToken(TokenKind.String, "<" + name + ">"), Sym("||") });
+                    if (!typed) text.Add(new SqlToken(TokenKind.Word, "TSQL_XMLTEXT"));
+                    text.Add(Sym("("));
+                    text.AddRange(value);
+                    text.Add(Sym(")"));
+                    if (name != null) text.AddRange(new[] { Sym("||"), new SqlToken(TokenKind.String, "</" + name + ">") });
+                    text.AddRange(new[] { Sym(","), new SqlToken(TokenKind.String, ""), Sym(")") });
+                }
+                if (!typed && row.Length > 0) text.AddRange(new[] { Sym("||"), new SqlToken(TokenKind.String, "</" + row + ">") });
+                var r = t.GetRange(0, open);
+                r.AddRange(Tokenize("(SELECT group_concat(\"__x\", '') FROM ("));
+                r.AddRange(t.GetRange(open + 1, items - open - 1));
+                r.AddRange(text);
+                r.AddRange(new[] { new SqlToken(TokenKind.Word, "AS"), new SqlToken(TokenKind.Name, "__x") });
+                r.AddRange(t.GetRange(from, i - from));
+                r.Add(Sym(")"));
+                r.Add(Sym(")"));
+                r.AddRange(t.GetRange(end, t.Count - end));
+                t = r;
+                i = open;
+            }
+            return t;
         }
 
         /// <summary>"alias = expression" in a select list (T-SQL's other way of naming a column) becomes "expression AS alias".</summary>

@@ -148,6 +148,44 @@ namespace SqlServerStandIn
             c.CreateFunction("OBJECT_ID", (object name) => ObjectId(c, name));
             c.CreateFunction("OBJECT_ID", (object name, object type) => ObjectId(c, name));
             c.CreateFunction("TSQL_CONVERT", (string type, object v, object style) => ConvertTo(type, v, style));
+            c.CreateFunction("STUFF", (object s, long start, long n, object with) => Stuff(s, start, n, with));
+            c.CreateFunction("TSQL_XMLTEXT", (object v) => v == null || v is DBNull ? null : ToText(v).Replace("&", "&amp;").Replace("<", "&lt;").Replace(">", "&gt;").Replace("\r", "&#x0D;"));
+            c.CreateFunction("TSQL_COLUMNTYPE", (string declared, string part) => ColumnType(declared, part));
+        }
+
+        /// <summary>T-SQL's STUFF: s with n characters from start (1-based) replaced by with; NULL where start is outside s or n is negative.</summary>
+        private static string Stuff(object s, long start, long n, object with)
+        {
+            if (s == null || s is DBNull) return null;
+            string text = ToText(s);
+            if (start < 1 || start > text.Length || n < 0) return null;
+            return text.Substring(0, (int)start - 1) + (with == null || with is DBNull ? "" : ToText(with)) + text.Substring((int)Math.Min(text.Length, start - 1 + n));
+        }
+
+        /// <summary>What INFORMATION_SCHEMA.COLUMNS tells of a column declared as declared (varchar(60), DECIMAL_REAL(18,2), int):
+        /// its DATA_TYPE, CHARACTER_MAXIMUM_LENGTH, NUMERIC_PRECISION or NUMERIC_SCALE.</summary>
+        private static object ColumnType(string declared, string part)
+        {
+            var m = Regex.Match(declared ?? "", @"^\s*(\w+)\s*(?:\(\s*(\d+)\s*(?:,\s*(\d+)\s*)?\))?");
+            string type = m.Groups[1].Value.ToLowerInvariant().Replace("_real", "");
+            if (type == "integer") type = "int";
+            long? size = m.Groups[2].Success ? long.Parse(m.Groups[2].Value) : (long?)null, scale = m.Groups[3].Success ? long.Parse(m.Groups[3].Value) : (long?)null;
+            var whole = new Dictionary<string, long> { { "bigint", 19 }, { "int", 10 }, { "smallint", 5 }, { "tinyint", 3 }, { "money", 19 }, { "smallmoney", 10 } };
+            bool text = type.Contains("char") || type.Contains("binary");
+            switch (part)
+            {
+                case "DATA_TYPE": return type;
+                case "CHARACTER_MAXIMUM_LENGTH": return text ? size ?? -1 : (long?)null;
+                case "NUMERIC_PRECISION":
+                    if (type == "decimal" || type == "numeric") return size ?? 18;
+                    if (type == "float") return 53L;
+                    if (type == "real") return 24L;
+                    return whole.ContainsKey(type) ? whole[type] : (long?)null;
+                default:
+                    if (type == "decimal" || type == "numeric") return scale ?? 0;
+                    if (type.Contains("money")) return 4L;
+                    return whole.ContainsKey(type) ? 0L : (long?)null;
+            }
         }
 
         /// <summary>OBJECT_ID: the table's or view's rowid in sqlite_master, or NULL when there is none.</summary>

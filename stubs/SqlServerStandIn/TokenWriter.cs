@@ -156,7 +156,8 @@ namespace SqlServerStandIn
                     break;
                 case ColumnKind.Bit:
                     if (isNull) { B(0); break; }
-                    B(1); B(Convert.ToInt64(v) != 0 ? 1 : 0);
+                    // SQLite keeps a bit set from the text 'True'/'False' as that text: it is read as SQL Server converts it (1/0).
+                    B(1); B((v is string && bool.TryParse((string)v, out bool b) ? b : Convert.ToInt64(v) != 0) ? 1 : 0);
                     break;
                 case ColumnKind.Float:
                     if (isNull) { B(0); break; }
