@@ -713,11 +713,12 @@ Public Class MetodosGerais
     ''' <param name="Parametros">Parâmetros</param>
     ''' <returns>DataSet</returns>
     Public Shared Function RetornaDataSet(ByVal SQL As String, _
-                                          ByVal Parametros() As OleDb.OleDbParameter, _
+                                          ByVal Parametros() As System.Data.Common.DbParameter, _
                                           ByVal Tipo As System.Data.CommandType) As DataSet
         ' OleDb reaches SQL Server through a COM provider, which this platform lacks: Mono answers
         ' NotImplementedException, and an OleDb connection or command, once made, ends the process
-        ' when it is finalized. The query runs on the data layer's connection instead.
+        ' when it is finalized. The query runs on the data layer's connection instead. Mono's
+        ' OleDbParameter can't even be given a name or value, so callers may pass SqlParameters.
         Dim entidade As New DAL.SqlClientEntity()
         Dim valores As New Collections.Specialized.ListDictionary
 

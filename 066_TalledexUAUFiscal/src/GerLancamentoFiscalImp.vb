@@ -468,7 +468,7 @@ Public Class GerLancamentoFiscalImp
         Dim resultado As New Comp.ResultadoExecucao
         resultado.Sucesso = True
         Dim namespaces(0) As String
-        namespaces(0) = "http://www.uau.com.br"
+        namespaces(0) = "http://www.erp.example"
 
         Dim arquivosXSD(0) As String
         arquivosXSD(0) = Importacao.ArquivosImportacao.LancFiscal_XSD

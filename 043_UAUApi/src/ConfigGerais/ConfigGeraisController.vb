@@ -52,7 +52,7 @@ Namespace ConfigGerais
                 lstInformacoes.Add(objComputerInfo.OSFullName)
 
                 Dim rsVersao As New DataSet
-                rsVersao = MetodosGerais.RetornaDataSet("SELECT @@VERSION")
+                rsVersao = MetodosGerais.RetornaDataSet("SELECT @@VERSION", Nothing, CommandType.Text)
                 lstInformacoes.Add(rsVersao.Tables(0).Rows(0)(0))
 
                 Return Ok(lstInformacoes.ToArray())

@@ -91,7 +91,7 @@ Namespace DiarioObra
 
                 Dim source = diarioObra.RetornarConsultaDiarioObra(request.codigo_empresa, request.codigo_obra, request.status)
 
-                diarioObraDataSet = Talledex.UAU.Comp.MetodosGerais.RetornaDataSet(source)
+                diarioObraDataSet = Talledex.UAU.Comp.MetodosGerais.RetornaDataSet(source, Nothing, CommandType.Text)
 
                 _result = Utilitarios.RetornaDataSetJson(diarioObraDataSet)
             Catch ex As Exception

@@ -79,7 +79,7 @@ Namespace ExtratoDoCliente
         Private Function ConsultarEmpreendimentosCliente(ByVal intCodPes As Integer, ByVal usuario As String, ByVal tipoUsuario As Integer) As DataTable
             Try
                 Dim sSQL As New StringBuilder()
-                Dim oleDbParametros As New List(Of OleDbParameter)
+                Dim oleDbParametros As New List(Of SqlClient.SqlParameter)
 
                 sSQL.Append("SELECT		Empresa_vrec, Desc_emp, Obra_vrec, Descr_obr, Num_vrec, ")
                 sSQL.Append("             Produto_itr, Descricao_psc, ")
@@ -103,7 +103,7 @@ Namespace ExtratoDoCliente
                     sSQL.Append("				emp_uo =  Empresa_vrec		AND ")
                     sSQL.Append("				obr_uo     =  Obra_vrec  AND ")
                     sSQL.Append("				usr_uo     =  ? ")
-                    oleDbParametros.Add(New OleDbParameter("@USUARIO", If(usuario, "")))
+                    oleDbParametros.Add(New SqlClient.SqlParameter("@USUARIO", If(usuario, "")))
                 End If
                 sSQL.Append("INNER JOIN   Empresas ON  ")
                 sSQL.Append("				Empresa_obr =  Codigo_emp ")
@@ -118,7 +118,7 @@ Namespace ExtratoDoCliente
                 sSQL.Append("LEFT JOIN	PrdSrv ON ")
                 sSQL.Append("				Produto_itr = NumProd_psc ")
                 sSQL.Append("WHERE		(VendaRecClientes.Cliente_Vrc = ? AND VendaRecClientes.Tipo_Vrc = 0 ) ")
-                oleDbParametros.Add(New OleDbParameter("@INTCODPES", intCodPes))
+                oleDbParametros.Add(New SqlClient.SqlParameter("@INTCODPES", intCodPes))
 
                 sSQL.Append("UNION ")
 
@@ -144,7 +144,7 @@ Namespace ExtratoDoCliente
                     sSQL.Append("				emp_uo =  Empresa_ven		AND ")
                     sSQL.Append("				obr_uo     =  Obra_ven  AND ")
                     sSQL.Append("				usr_uo     =  ? ")
-                    oleDbParametros.Add(New OleDbParameter("@USUARIO", If(usuario, "")))
+                    oleDbParametros.Add(New SqlClient.SqlParameter("@USUARIO", If(usuario, "")))
                 End If
                 sSQL.Append("INNER JOIN   Empresas ON  ")
                 sSQL.Append("				Empresa_obr =  Codigo_emp ")
@@ -160,7 +160,7 @@ Namespace ExtratoDoCliente
                 sSQL.Append("				Produto_itv = NumProd_psc ")
                 sSQL.Append("WHERE		(VendaClientes.Cliente_CVen = ? AND VendaClientes.Tipo_Cven = 0) ")
                 sSQL.Append("ORDER BY		Num_vrec ")
-                oleDbParametros.Add(New OleDbParameter("@INTCODPES", intCodPes))
+                oleDbParametros.Add(New SqlClient.SqlParameter("@INTCODPES", intCodPes))
 
                 ConsultarEmpreendimentosCliente = MetodosGerais.RetornaDataSet(sSQL.ToString(), oleDbParametros.ToArray(), CommandType.Text).Tables(0)
             Catch ex As Exception
@@ -447,13 +447,13 @@ Namespace ExtratoDoCliente
 
         Private Function ConsultarItensVenda(ByVal intEmpresa As Integer, ByVal strObra As String, ByVal intNumVenda As Integer) As DataTable
             Try
-                Dim oleDbParametros(5) As OleDbParameter
-                oleDbParametros(0) = New OleDbParameter("@Empresa", intEmpresa)
-                oleDbParametros(1) = New OleDbParameter("@Obra", strObra)
-                oleDbParametros(2) = New OleDbParameter("@NumVenda", intNumVenda)
-                oleDbParametros(3) = New OleDbParameter("@Empresa", intEmpresa)
-                oleDbParametros(4) = New OleDbParameter("@Obra", strObra)
-                oleDbParametros(5) = New OleDbParameter("@NumVenda", intNumVenda)
+                Dim oleDbParametros(5) As SqlClient.SqlParameter
+                oleDbParametros(0) = New SqlClient.SqlParameter("@Empresa", intEmpresa)
+                oleDbParametros(1) = New SqlClient.SqlParameter("@Obra", strObra)
+                oleDbParametros(2) = New SqlClient.SqlParameter("@NumVenda", intNumVenda)
+                oleDbParametros(3) = New SqlClient.SqlParameter("@Empresa", intEmpresa)
+                oleDbParametros(4) = New SqlClient.SqlParameter("@Obra", strObra)
+                oleDbParametros(5) = New SqlClient.SqlParameter("@NumVenda", intNumVenda)
 
                 Dim sSQL As New StringBuilder()
 

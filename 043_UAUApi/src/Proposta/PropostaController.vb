@@ -79,7 +79,7 @@ Namespace Proposta
 
                 ' The single table carries the repository's TableName. Renaming that repository
                 ' table renames what the client receives.
-                Dim ds As DataSet = MetodosGerais.RetornaDataSet(componentePropostas.ConsultarPropostaPorVendedor(request.status, request.status_proposta, request.num_vendedor), repositorioPropostaVenda.QuerySource)
+                Dim ds As DataSet = MetodosGerais.RetornaDataSet(componentePropostas.ConsultarPropostaPorVendedor(request.status, request.status_proposta, request.num_vendedor).DefaultView, repositorioPropostaVenda.QuerySource)
 
                 Return Utilitarios.RetornaDataSetJson(ds)
 
@@ -96,7 +96,7 @@ Namespace Proposta
             Dim repositorioPropostaVenda As New Repositorio.PropostaVenda
 
             Try
-                Return Utilitarios.RetornaDataSetJson(MetodosGerais.RetornaDataSet(componentePropostas.ConsultarPropostaVendaPorChave(request.num_proposta), repositorioPropostaVenda.QuerySource))
+                Return Utilitarios.RetornaDataSetJson(MetodosGerais.RetornaDataSet(componentePropostas.ConsultarPropostaVendaPorChave(request.num_proposta).DefaultView, repositorioPropostaVenda.QuerySource))
 
             Catch ex As Exception
                 Return ServerError(ex, "")
@@ -111,7 +111,7 @@ Namespace Proposta
             Dim repositorioPropostaVendaSeguro As New Repositorio.PropostaVendaSeguro
 
             Try
-                Return Utilitarios.RetornaDataSetJson(MetodosGerais.RetornaDataSet(componentePropostas.ConsultarPropostaVendaSeguro(request.num_proposta), repositorioPropostaVendaSeguro.QuerySource))
+                Return Utilitarios.RetornaDataSetJson(MetodosGerais.RetornaDataSet(componentePropostas.ConsultarPropostaVendaSeguro(request.num_proposta).DefaultView, repositorioPropostaVendaSeguro.QuerySource))
 
             Catch ex As Exception
                 Return ServerError(ex, "")
@@ -146,58 +146,58 @@ Namespace Proposta
             ' Tables.Add throws on a duplicate name, and the whole request then ends in the Catch.
             Try
                 'CABEÇALHO
-                Dim dtPropostaVenda As DataTable = MetodosGerais.RetornaDataTable(componentePropostas.ConsultarPropostaVendaPorChave(request.numProposta), repositorioPropostaVenda.QuerySource)
+                Dim dtPropostaVenda As DataTable = MetodosGerais.RetornaDataTable(componentePropostas.ConsultarPropostaVendaPorChave(request.numProposta).DefaultView, repositorioPropostaVenda.QuerySource)
                 dsPropostaVendaInteira.Tables.Add(dtPropostaVenda)
 
                 'CLIENTES
-                Dim dtPropostaClientes As DataTable = MetodosGerais.RetornaDataTable(componentePropostas.ConsultarPropostaClientes(request.numProposta), repositorioPropostaClientes.QuerySource)
+                Dim dtPropostaClientes As DataTable = MetodosGerais.RetornaDataTable(componentePropostas.ConsultarPropostaClientes(request.numProposta).DefaultView, repositorioPropostaClientes.QuerySource)
                 dsPropostaVendaInteira.Tables.Add(dtPropostaClientes)
 
                 'ITENS
-                Dim dtPropostaItens As DataTable = MetodosGerais.RetornaDataTable(componentePropostas.ConsultarPropostaItens(request.numProposta), repositorioPropostaItens.QuerySource)
+                Dim dtPropostaItens As DataTable = MetodosGerais.RetornaDataTable(componentePropostas.ConsultarPropostaItens(request.numProposta).DefaultView, repositorioPropostaItens.QuerySource)
                 dsPropostaVendaInteira.Tables.Add(dtPropostaItens)
 
                 'COMISSÃO
-                Dim dtPropostaComissao As DataTable = MetodosGerais.RetornaDataTable(componentePropostas.ConsultarPropostaComissao(request.numProposta), repositorioPropostaComissao.QuerySource)
+                Dim dtPropostaComissao As DataTable = MetodosGerais.RetornaDataTable(componentePropostas.ConsultarPropostaComissao(request.numProposta).DefaultView, repositorioPropostaComissao.QuerySource)
                 dsPropostaVendaInteira.Tables.Add(dtPropostaComissao)
 
                 'INDEXADORES
-                Dim dtPropostaPlanoIndexador As DataTable = MetodosGerais.RetornaDataTable(componentePropostas.ConsultarPropostaPlanoIndexador(request.numProposta), repositorioPropostaPlanoIndexador.QuerySource)
+                Dim dtPropostaPlanoIndexador As DataTable = MetodosGerais.RetornaDataTable(componentePropostas.ConsultarPropostaPlanoIndexador(request.numProposta).DefaultView, repositorioPropostaPlanoIndexador.QuerySource)
                 dsPropostaVendaInteira.Tables.Add(dtPropostaPlanoIndexador)
 
                 'Parcelas
-                Dim dtPropostaParcela As DataTable = MetodosGerais.RetornaDataTable(componentePropostas.ConsultarPropostaParcela(request.numProposta, GerPropostaVenda.EnumOrderPropostaParcela.NumParc, False), repositorioPropostaParcela.QuerySource)
+                Dim dtPropostaParcela As DataTable = MetodosGerais.RetornaDataTable(componentePropostas.ConsultarPropostaParcela(request.numProposta, GerPropostaVenda.EnumOrderPropostaParcela.NumParc, False).DefaultView, repositorioPropostaParcela.QuerySource)
                 dsPropostaVendaInteira.Tables.Add(dtPropostaParcela)
 
                 ' Log
-                Dim dtPropostaLogParc As DataTable = MetodosGerais.RetornaDataTable(componentePropostas.ConsultarPropostaLogParc(request.numProposta, ""), repositorioPropostaLogParc.QuerySource)
+                Dim dtPropostaLogParc As DataTable = MetodosGerais.RetornaDataTable(componentePropostas.ConsultarPropostaLogParc(request.numProposta, "").DefaultView, repositorioPropostaLogParc.QuerySource)
                 dsPropostaVendaInteira.Tables.Add(dtPropostaLogParc)
 
-                Dim dtPropostaModeloParc As DataTable = MetodosGerais.RetornaDataTable(componentePropostas.ConsultarPropostaModeloParc(request.numProposta), repositorioPropostaModeloParc.QuerySource)
+                Dim dtPropostaModeloParc As DataTable = MetodosGerais.RetornaDataTable(componentePropostas.ConsultarPropostaModeloParc(request.numProposta).DefaultView, repositorioPropostaModeloParc.QuerySource)
                 dsPropostaVendaInteira.Tables.Add(dtPropostaModeloParc)
 
                 'SEGURO
-                Dim dtPropostaSeguro As DataTable = MetodosGerais.RetornaDataTable(componentePropostas.ConsultarPropostaVendaSeguro(request.numProposta), "PropostaSeguro")
+                Dim dtPropostaSeguro As DataTable = MetodosGerais.RetornaDataTable(componentePropostas.ConsultarPropostaVendaSeguro(request.numProposta).DefaultView, "PropostaSeguro")
                 dsPropostaVendaInteira.Tables.Add(dtPropostaSeguro)
 
                 ''COMISSÃO PARCELAMENTO
-                Dim dtPropostaComissaoParcelamento As DataTable = MetodosGerais.RetornaDataTable(componenteComissao.ConsultarPropComisParc(request.numProposta), repositorioPropostaComissaoParcelamento.QuerySource)
+                Dim dtPropostaComissaoParcelamento As DataTable = MetodosGerais.RetornaDataTable(componenteComissao.ConsultarPropComisParc(request.numProposta).DefaultView, repositorioPropostaComissaoParcelamento.QuerySource)
                 dsPropostaVendaInteira.Tables.Add(dtPropostaComissaoParcelamento)
 
                 ''CUSTAS RETENÇÃO PARCELAMENTO
-                Dim dtpropostacustasRetencaoParcela As DataTable = MetodosGerais.RetornaDataTable(componentePropostas.ConsultarPropostaCustasRetencaoParc(request.numProposta), repositorioPropostaCustasRetencaoParcela.QuerySource)
+                Dim dtpropostacustasRetencaoParcela As DataTable = MetodosGerais.RetornaDataTable(componentePropostas.ConsultarPropostaCustasRetencaoParc(request.numProposta).DefaultView, repositorioPropostaCustasRetencaoParcela.QuerySource)
                 dsPropostaVendaInteira.Tables.Add(dtpropostacustasRetencaoParcela)
 
                 ''CUSTAS RETENÇÃO 
-                Dim dtpropostacustasRetencao As DataTable = MetodosGerais.RetornaDataTable(componentePropostas.ConsultarPropostaCustasRetencao(request.numProposta), repositorioPropostaCustasRetencao.QuerySource)
+                Dim dtpropostacustasRetencao As DataTable = MetodosGerais.RetornaDataTable(componentePropostas.ConsultarPropostaCustasRetencao(request.numProposta).DefaultView, repositorioPropostaCustasRetencao.QuerySource)
                 dsPropostaVendaInteira.Tables.Add(dtpropostacustasRetencao)
 
                 ''PROPOSTA SHOPPING 
-                Dim dtPropostaShopping As DataTable = MetodosGerais.RetornaDataTable(componentePropostas.ConsultarPropostaShopping(request.numProposta), repositorioPropostaShopping.QuerySource)
+                Dim dtPropostaShopping As DataTable = MetodosGerais.RetornaDataTable(componentePropostas.ConsultarPropostaShopping(request.numProposta).DefaultView, repositorioPropostaShopping.QuerySource)
                 dsPropostaVendaInteira.Tables.Add(dtPropostaShopping)
 
                 ''PROPOSTA CAP 
-                Dim dtPropostaCAP As DataTable = MetodosGerais.RetornaDataTable(componentePropostas.ConsultarPropostaCAP(request.numProposta), repositorioPropostaCAP.QuerySource)
+                Dim dtPropostaCAP As DataTable = MetodosGerais.RetornaDataTable(componentePropostas.ConsultarPropostaCAP(request.numProposta).DefaultView, repositorioPropostaCAP.QuerySource)
                 dsPropostaVendaInteira.Tables.Add(dtPropostaCAP)
 
                 ' Tables are serialized in the order added. A failure in any one section discards
@@ -224,11 +224,11 @@ Namespace Proposta
 
             Try
                 'CABEÇALHO
-                Dim dtPropostaVenda As DataTable = MetodosGerais.RetornaDataTable(componentePropostas.ConsultarPropostaVendaPorChave(request.num_proposta), repositorioPropostaVenda.QuerySource)
+                Dim dtPropostaVenda As DataTable = MetodosGerais.RetornaDataTable(componentePropostas.ConsultarPropostaVendaPorChave(request.num_proposta).DefaultView, repositorioPropostaVenda.QuerySource)
                 dsPropostaVenda.Tables.Add(dtPropostaVenda)
 
                 'CLIENTES
-                Dim dtPropostaClientes As DataTable = MetodosGerais.RetornaDataTable(componentePropostas.ConsultarPropostaClientes(request.num_proposta), repositorioPropostaClientes.QuerySource)
+                Dim dtPropostaClientes As DataTable = MetodosGerais.RetornaDataTable(componentePropostas.ConsultarPropostaClientes(request.num_proposta).DefaultView, repositorioPropostaClientes.QuerySource)
 
                 'Inclui o telefone dos prospects
                 dtPropostaClientes.Columns.Add(New DataColumn("Telefone_ppt", GetType(String)))
@@ -242,7 +242,7 @@ Namespace Proposta
                 ' One phone lookup runs per client row, keyed by NumPptCliente_Pcli. The cost
                 ' grows with the number of clients on the proposal.
                 For Each dr As DataRow In dtPropostaClientes.Rows
-                    Dim dsTelefones As DataSet = ProspectController.ConsultarTelefonePorProspect(dr("NumPptCliente_Pcli"))
+                    Dim dsTelefones As DataSet = ProspectController.ConsultarTelefonePorProspect(CInt(dr("NumPptCliente_Pcli")))
                     ' The string is reset per client so one client's numbers never carry into the
                     ' next row.
                     Telefones = "" 'Inicializa a variável de telefones para o cliente
@@ -266,15 +266,15 @@ Namespace Proposta
                 dsPropostaVenda.Tables.Add(dtPropostaClientes)
 
                 'ITENS
-                Dim dtPropostaItens As DataTable = MetodosGerais.RetornaDataTable(componentePropostas.ConsultarPropostaItens(request.num_proposta), repositorioPropostaItens.QuerySource)
+                Dim dtPropostaItens As DataTable = MetodosGerais.RetornaDataTable(componentePropostas.ConsultarPropostaItens(request.num_proposta).DefaultView, repositorioPropostaItens.QuerySource)
                 dsPropostaVenda.Tables.Add(dtPropostaItens)
 
                 ' Log
-                Dim dtPropostaLogParc As DataTable = MetodosGerais.RetornaDataTable(componentePropostas.ConsultarPropostaLogParc(request.num_proposta, ""), repositorioPropostaLogParc.QuerySource)
+                Dim dtPropostaLogParc As DataTable = MetodosGerais.RetornaDataTable(componentePropostas.ConsultarPropostaLogParc(request.num_proposta, "").DefaultView, repositorioPropostaLogParc.QuerySource)
                 dsPropostaVenda.Tables.Add(dtPropostaLogParc)
 
                 'INDEXADORES
-                Dim dtPropostaPlanoIndexador As DataTable = MetodosGerais.RetornaDataTable(componentePropostas.ConsultarPropostaPlanoIndexador(request.num_proposta), repositorioPropostaPlanoIndexador.QuerySource)
+                Dim dtPropostaPlanoIndexador As DataTable = MetodosGerais.RetornaDataTable(componentePropostas.ConsultarPropostaPlanoIndexador(request.num_proposta).DefaultView, repositorioPropostaPlanoIndexador.QuerySource)
                 dsPropostaVenda.Tables.Add(dtPropostaPlanoIndexador)
 
                 Return Utilitarios.RetornaDataSetJson(dsPropostaVenda)
@@ -293,7 +293,7 @@ Namespace Proposta
             Try
                 ' Only the values from the request vary. The literal arguments are fixed for every
                 ' call through this endpoint.
-                Dim ds As DataSet = MetodosGerais.RetornaDataSet(componentePropostas.ConsultarProposta(request.enumopcaocons_prop, request.status, request.status_aprov, request.empresa, request.emp_obra, "", "0", request.cod_resp, request.todos_proposta, "", "", "", False), repositorioPropostaVenda.QuerySource)
+                Dim ds As DataSet = MetodosGerais.RetornaDataSet(componentePropostas.ConsultarProposta(request.enumopcaocons_prop, request.status, request.status_aprov, request.empresa, request.emp_obra, "", "0", request.cod_resp, request.todos_proposta, "", "", "", False).DefaultView, repositorioPropostaVenda.QuerySource)
 
                 Return Utilitarios.RetornaDataSetJson(ds)
             Catch ex As Exception
@@ -385,7 +385,7 @@ Namespace Proposta
             ' instead.
             Dim componenteParcela As New GerParcelas
 
-            Dim tiposParcela As DataSet = MetodosGerais.RetornaDataSet(componenteParcela.BuscaTiposParcela(request.tipo_filtro), "TipoParcela")
+            Dim tiposParcela As DataSet = MetodosGerais.RetornaDataSet(componenteParcela.BuscaTiposParcela(request.tipo_filtro).DefaultView, "TipoParcela")
             Return Utilitarios.RetornaDataSetJson(tiposParcela)
         End Function
 
@@ -395,7 +395,7 @@ Namespace Proposta
 
             ' The table is named "TipoParcela", the same as in BuscaTiposParcela, so clients read
             ' both results under that name.
-            Dim shoppingParcela As DataSet = MetodosGerais.RetornaDataSet(componenteParcela.ConsultarParcelasShopping(request.tipo_contrato), "TipoParcela")
+            Dim shoppingParcela As DataSet = MetodosGerais.RetornaDataSet(componenteParcela.ConsultarParcelasShopping(request.tipo_contrato).DefaultView, "TipoParcela")
             Return Utilitarios.RetornaDataSetJson(shoppingParcela)
         End Function
 
@@ -403,7 +403,7 @@ Namespace Proposta
         Public Function BuscaTiposVencimento() As IHttpActionResult
             Dim componenteTipoVenc As New GerTipoVencimento
 
-            Dim tiposVencimento As DataSet = MetodosGerais.RetornaDataSet(componenteTipoVenc.ConsultarTipoVencimentoAtivoPorStatus(enumStatusTipoVenc.Todos), "TipoVencimento")
+            Dim tiposVencimento As DataSet = MetodosGerais.RetornaDataSet(componenteTipoVenc.ConsultarTipoVencimentoAtivoPorStatus(enumStatusTipoVenc.Todos).DefaultView, "TipoVencimento")
             Return Utilitarios.RetornaDataSetJson(tiposVencimento)
         End Function
 
@@ -411,7 +411,7 @@ Namespace Proposta
         Public Function BuscaIndicesReajuste() As IHttpActionResult
             Dim componenteTipoVenc As New GerIndices
 
-            Dim indicesPorStatus As DataSet = MetodosGerais.RetornaDataSet(componenteTipoVenc.ConsultarIndicesPorStatus(Talledex.UAU.Comp.EnumStatusAtivoInativoFiltro.Ambos), "Reajuste")
+            Dim indicesPorStatus As DataSet = MetodosGerais.RetornaDataSet(componenteTipoVenc.ConsultarIndicesPorStatus(Talledex.UAU.Comp.EnumStatusAtivoInativoFiltro.Ambos).DefaultView, "Reajuste")
 
             Return Utilitarios.RetornaDataSetJson(indicesPorStatus)
         End Function
@@ -420,7 +420,7 @@ Namespace Proposta
         Public Function ConsultarTipoVencPorChave(ByVal request As ConsultarTipoVencPorChaveRequest) As IHttpActionResult
             Dim componenteTipoVenc As New GerTipoVencimento
 
-            Dim tipoVencimentoPorChave As DataSet = MetodosGerais.RetornaDataSet(componenteTipoVenc.ConsultarTipoVencimentoPorChave(request.codtipo_venc), "TipoVenc")
+            Dim tipoVencimentoPorChave As DataSet = MetodosGerais.RetornaDataSet(componenteTipoVenc.ConsultarTipoVencimentoPorChave(request.codtipo_venc).DefaultView, "TipoVenc")
             Return Utilitarios.RetornaDataSetJson(tipoVencimentoPorChave)
         End Function
 
@@ -459,7 +459,7 @@ Namespace Proposta
 
             Try
                 ' The result table is named by the literal "PropostaBloco", not by a repository.
-                Return Utilitarios.RetornaDataSetJson(MetodosGerais.RetornaDataSet(componentePropostas.ConsultarPropostaBloco(request.empresa, request.obra, request.num_proposta), "PropostaBloco"))
+                Return Utilitarios.RetornaDataSetJson(MetodosGerais.RetornaDataSet(componentePropostas.ConsultarPropostaBloco(request.empresa, request.obra, request.num_proposta).DefaultView, "PropostaBloco"))
             Catch ex As Exception
                 Return ServerError(ex, "")
             End Try

@@ -1004,10 +1004,8 @@ Namespace UAU.DAL
 
 #End Region
 
-        ''' <summary>Callers write Using New X: the rows loaded are let go, closing the recordset.</summary>
+        ''' <summary>Callers write Using New X and return X from inside it: the rows loaded stay (they are held in memory).</summary>
         Public Sub Dispose() Implements IDisposable.Dispose
-            If IsOpen Then _view.Close()
-            _view = Nothing
         End Sub
 
     End Class

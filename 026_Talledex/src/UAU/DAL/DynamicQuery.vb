@@ -78,6 +78,7 @@ Namespace UAU.DAL
         Private _aggregates As New List(Of AggregateParameter)
         ''' <summary>Column and alias; an expression is kept whole as the value, with no key.</summary>
         Private _resultColumns As New List(Of KeyValuePair(Of String, String))
+        Private _expressions As Integer
         Private _groupBy As New List(Of String)
         Private _orderBy As New List(Of String)
         Private _joins As ListJoinsParameter
@@ -163,11 +164,13 @@ Namespace UAU.DAL
         End Sub
 
         Public Sub AddResultExpression(ByVal expression As String, Optional ByVal [alias] As String = "")
+            _expressions += 1
             _resultColumns.Add(New KeyValuePair(Of String, String)(Nothing, If(String.IsNullOrEmpty([alias]), expression, expression & " AS [" & [alias] & "]")))
         End Sub
 
         Public Sub RemoveAllResultColumn()
             _resultColumns.Clear()
+            _expressions = 0
         End Sub
 
         Public Sub AddGroupBy(ByVal columnName As String)
@@ -307,8 +310,13 @@ Namespace UAU.DAL
                     columns.Add(AggregateText(agg))
                 End If
             Next
-            If columns.Count = 0 Then
-                columns.Add(If(HasJoins, TableRef() & ".*", "*"))
+            ' Expressions alone (a joined description, a computed value) come after the table's own columns; a query that
+            ' names its columns (a column, a "*" of its own, DISTINCT, an aggregate or a grouping) gets only those.
+            Dim ownColumns As Boolean = _distinct OrElse _groupBy.Count > 0 OrElse columns.Count > _resultColumns.Count OrElse _resultColumns.Count > _expressions OrElse
+                _resultColumns.Exists(Function(c) c.Value.Trim().EndsWith("*") OrElse
+                    RegularExpressions.Regex.IsMatch(c.Value, "^\s*DISTINCT\b|\b(SUM|COUNT|MAX|MIN|AVG)\s*\(", RegularExpressions.RegexOptions.IgnoreCase))
+            If columns.Count = 0 OrElse Not ownColumns Then
+                columns.Insert(0, If(HasJoins, TableRef() & ".*", "*"))
             End If
             If HasJoins Then
                 For Each join As JoinParameter In _joins
@@ -470,6 +478,8 @@ Namespace UAU.DAL
         Private Function ListValueTexts(ByVal wp As WhereParameter, ByVal params As List(Of UAUADODB.Parameter)) As List(Of String)
             Dim names As New List(Of String)
             For Each v As Object In ListValues(wp.Value)
+                ' A bit column's list comes as numbers ("0, 1"), which SqlClient takes only as Booleans.
+                If wp.Param IsNot Nothing AndAlso wp.Param.Type = UAUADODB.DataTypeEnum.adBoolean AndAlso TypeOf v Is String AndAlso IsNumeric(v) Then v = CDbl(v) <> 0
                 names.Add(ValueText(wp, v, params))
             Next
             Return names
@@ -489,7 +499,8 @@ Namespace UAU.DAL
                     Return column & " BETWEEN " & ValueText(wp, wp.BetweenBeginValue, params) & " AND " & ValueText(wp, wp.BetweenEndValue, params)
                 Case WhereParameter.Operand.In_, WhereParameter.Operand.NotIn
                     Dim op As String = If(wp.Operator = WhereParameter.Operand.NotIn, " NOT IN (", " IN (")
-                    If Not wp.UseParameter Then Return column & op & CStr(wp.Value) & ")"
+                    ' A subquery (the text of another query's GenerateSQL) goes in as it is written.
+                    If Not wp.UseParameter OrElse (TypeOf wp.Value Is String AndAlso CStr(wp.Value).TrimStart().StartsWith("SELECT ", StringComparison.OrdinalIgnoreCase)) Then Return column & op & CStr(wp.Value) & ")"
                     Return column & op & String.Join(", ", ListValueTexts(wp, params)) & ")"
                 Case WhereParameter.Operand.Any_LIKE
                     Dim patterns As List(Of String) = ListValueTexts(wp, params)
