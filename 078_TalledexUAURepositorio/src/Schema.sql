@@ -5219,6 +5219,7 @@ CREATE TABLE [EnvelopesAssinaturas] (
     [Nome_enva] VARCHAR(100),
     [Status_enva] TINYINT,
     [Ordem_enva] TINYINT,
+    [AcaoSignatario_enva] TINYINT,
     PRIMARY KEY ([Num_enva])
 );
 CREATE TABLE [EnvelopesDocs] (
