@@ -1,5 +1,6 @@
 ' The contract follow-up (043 AcompContratos, AcompanhamentosServicos) is refused once the contract's
-' deadline and its grace days have passed: GerContratos of 004 on the stand-in.
+' deadline and its grace days have passed, and lists the approved contracts of a list of works: GerContratos of
+' 004 on the stand-in.
 <Collection("Banco")>
 Public Class ContratosTests
     Private ReadOnly _banco As BancoFixture
@@ -40,6 +41,18 @@ Public Class ContratosTests
             Dim sql = acompanhamentos.GerarSqlParaConsultarAcompanhamentoDeExecucaoDeContrato(2, "50", "0,2", Nothing, Nothing, "", -1, False, "")
             Dim linhas = Talledex.UAU.Comp.MetodosGerais.RetornaDataSet(sql, Nothing, CommandType.Text).Tables(0).Rows.Cast(Of DataRow)()
             Assert.Equal({"1 01 - Fundação 20.00", "2  20.00"}, linhas.OrderBy(Function(r) CInt(r("Cod_aec"))).Select(Function(r) $"{r("Cod_aec")} {r("Item_AcPl")} {CDec(r("ValorTotal")):0.00}"))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub AprovadosPorChaveSaoOsDasObrasDaListaEmpresaObra()
+        ' 043 AcompContratos/ConsultarContratosAprovadosPorChave: the list "empresa|obra,..." read by fn_ListEmpObr.
+        For Each contrato In {(3, 60, "OA", 1), (3, 61, "OB", 1), (3, 62, "OA", 2), (4, 63, "OA", 1), (3, 64, "OC", 1)}
+            _banco.Executar($"INSERT INTO Contratos (Empresa_cont, Cod_cont, Obra_cont, Status_cont) VALUES ({contrato.Item1}, {contrato.Item2}, '{contrato.Item3}', {contrato.Item4})")
+        Next
+        Using contratos As New Talledex.UAU.Comp.GerContratos
+            Dim aprovados = Talledex.UAU.Comp.MetodosGerais.RetornaDataTable(contratos.ConsultarContratosAprovadosPorChave("3|OA,3|OB,4|OB"))
+            Assert.Equal({60, 61}, aprovados.Rows.Cast(Of DataRow)().Select(Function(r) CInt(r("Cod_cont"))))
         End Using
     End Sub
 End Class

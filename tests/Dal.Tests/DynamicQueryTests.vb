@@ -1,5 +1,6 @@
 ' Tests of the SELECT that DynamicQuery (026) builds through the table class ConfigCadObrigatorio of 078:
-' a where with several operators, a join and an aggregate, as text and parameters, and run on the stand-in.
+' a where with several operators, a join and an aggregate, expressions beside the table's columns, an IN over a
+' subquery or a bit column's list, as text and parameters, and run on the stand-in.
 Imports Talledex.UAU.DAL
 
 
@@ -104,5 +105,54 @@ Public Class DynamicQueryTests
         Assert.True(e.Query.Load())
         Assert.Equal(1, e.RowCount)
         Assert.Equal("Pessoas", e.Tabela_Obrig)
+    End Sub
+
+    <Fact>
+    Public Sub ExpressionsAloneComeAfterTheTablesOwnColumnsAndAQueryThatNamesItsColumnsGetsOnlyThose()
+        Dim e As New ConfigCadObrigatorio()
+        e.Query.AddResultExpression("Anexos_Obrig + 1", "Mais")
+        e.Where.Tabela_Obrig.Value = "Obras"
+        Assert.Equal("SELECT *, Anexos_Obrig + 1 AS [Mais] FROM [ConfigCadObrigatorio] WHERE [Tabela_Obrig] = @Tabela_Obrig_w0", e.Query.GenerateSQL())
+        Assert.True(e.Query.Load())
+        Assert.Equal("Alvara", e.Descricao_Obrig)
+        Assert.Equal(4, Convert.ToInt32(e.GetColumn("Mais")))
+
+        Dim sql = Function(montar As Action(Of ConfigCadObrigatorio))
+                      Dim c As New ConfigCadObrigatorio()
+                      montar(c)
+                      Return c.Query.GenerateSQL()
+                  End Function
+        Assert.Equal("SELECT [Tabela_Obrig], Anexos_Obrig + 1 AS [Mais] FROM [ConfigCadObrigatorio]",
+                     sql(Sub(c)
+                             c.Query.AddResultColumn("Tabela_Obrig")
+                             c.Query.AddResultExpression("Anexos_Obrig + 1", "Mais")
+                         End Sub))
+        Assert.Equal("SELECT DISTINCT Tabela_Obrig FROM [ConfigCadObrigatorio]",
+                     sql(Sub(c)
+                             c.Query.Distinct = True
+                             c.Query.AddResultExpression("Tabela_Obrig")
+                         End Sub))
+        Assert.Equal("SELECT COUNT(*) AS [N] FROM [ConfigCadObrigatorio]", sql(Sub(c) c.Query.AddResultExpression("COUNT(*)", "N")))
+    End Sub
+
+    <Fact>
+    Public Sub InTakesASubqueryAsWrittenAndABitColumnsNumericListAsBooleans()
+        Dim e As New ConfigCadObrigatorio()
+        e.Where.Processo_Obrig.Operator = WhereParameter.Operand.In_
+        e.Where.Processo_Obrig.Value = "SELECT [Num_proc] FROM [ProcessosObrig]"
+        Assert.Equal("SELECT * FROM [ConfigCadObrigatorio] WHERE [Processo_Obrig] IN (SELECT [Num_proc] FROM [ProcessosObrig])", e.Query.GenerateSQL())
+        Assert.True(e.Query.Load())
+        Assert.Equal(2, e.RowCount)
+
+        _db.Execute("INSERT INTO ConfigCadObrigatorio VALUES (31, 'Bit0', 'Zero', NULL, 'ana', '2024-01-01', 0)" &
+                    " INSERT INTO ConfigCadObrigatorio VALUES (31, 'Bit1', 'Um', NULL, 'ana', '2024-01-01', 1)" &
+                    " INSERT INTO ConfigCadObrigatorio VALUES (31, 'Bit2', 'Dois', NULL, 'ana', '2024-01-01', 2)")
+        Dim b As New ConfigCadObrigatorio()
+        b.Where.Processo_Obrig.Value = 31
+        b.Query.AddWhereParemeter(WhereParameter.Conj.AND_, "Anexos_Obrig", SqlDbType.Bit, WhereParameter.Operand.In_, "0, 1")
+        Assert.True(b.Query.Load())
+        Assert.Equal({"@Processo_Obrig_w0=31", "@Anexos_Obrig_w1=False", "@Anexos_Obrig_w2=True"},
+                     b.Query.QueryParameters.Select(Function(p) p.Name & "=" & CStr(p.Value)).ToArray())
+        Assert.Equal(2, b.RowCount)
     End Sub
 End Class

@@ -170,7 +170,7 @@ Namespace Pessoas
                 Dim i As Integer
                 Dim ds As DataSet
                 Dim sSql As String
-                Dim oParameters() As OleDbParameter
+                Dim oParameters() As SqlClient.SqlParameter
 
                 ' Each "+" separates a search term. For example, "ana+sp" gives {"ana", "sp"}.
                 aValores = request.valor.Split("+")
@@ -227,7 +227,7 @@ Namespace Pessoas
                         If aValores(k) <> "" Then
                             ' Every term is wrapped in % so it matches anywhere in the field.
                             sValor = "%" & aValores(k) & "%"
-                            oParameters(iAux) = New OleDbParameter(oParam(j) & i, sValor)
+                            oParameters(iAux) = New SqlClient.SqlParameter(oParam(j) & i, sValor)
                             iAux += 1
                         End If
                     Next
@@ -273,7 +273,7 @@ Namespace Pessoas
         Public Function BuscaAvancadaPes(request As BuscaAvancadaPesRequest) As IHttpActionResult
             ' There is one fixed slot per filter, indexed in the same order the conditions are
             ' appended below. Unused filters leave their slot as Nothing.
-            Dim params(5) As System.Data.OleDb.OleDbParameter
+            Dim params(5) As SqlClient.SqlParameter
             Try
 
                 ' There is no DISTINCT here, so a person appears once per phone row.
@@ -293,19 +293,19 @@ Namespace Pessoas
                 If request.nome.Trim <> "" Then
                     sSql.Append(" AND nome_pes LIKE ?")
                     request.criterio += "Nome contendo: " & request.nome.Trim & " / "
-                    params(0) = New OleDbParameter("@NOME", "%" & Utilitarios.SubstituirAsteriscoPorPorcento(request.nome.Trim) & "%")
+                    params(0) = New SqlClient.SqlParameter("@NOME", "%" & Utilitarios.SubstituirAsteriscoPorPorcento(request.nome.Trim) & "%")
                 End If
 
                 If request.endereco.Trim <> "" Then
                     sSql.Append(" AND Endereco_pend LIKE ?")
                     request.criterio += "Endereço contendo: " & request.endereco.Trim & " / "
-                    params(1) = New OleDbParameter("@END", "%" & Utilitarios.SubstituirAsteriscoPorPorcento(request.endereco.Trim) & "%")
+                    params(1) = New SqlClient.SqlParameter("@END", "%" & Utilitarios.SubstituirAsteriscoPorPorcento(request.endereco.Trim) & "%")
                 End If
 
                 If request.email.Trim <> "" Then
                     sSql.Append(" AND email_pes LIKE ?")
                     request.criterio += "Email contendo: " & request.email.Trim & " / "
-                    params(2) = New OleDbParameter("@EMAIL", "%" & Utilitarios.SubstituirAsteriscoPorPorcento(request.email.Trim) & "%")
+                    params(2) = New SqlClient.SqlParameter("@EMAIL", "%" & Utilitarios.SubstituirAsteriscoPorPorcento(request.email.Trim) & "%")
                 End If
 
                 If request.cpf.Trim <> "" Then
@@ -313,19 +313,19 @@ Namespace Pessoas
                     ' for them.
                     sSql.Append(" AND cpf_pes = ?")
                     request.criterio += "CPF contendo: " & request.cpf.Trim & " / "
-                    params(3) = New OleDbParameter("@CPF", request.cpf.Trim)
+                    params(3) = New SqlClient.SqlParameter("@CPF", request.cpf.Trim)
                 End If
 
                 If request.uf.Trim <> "" Then
                     sSql.Append(" AND UF_pend = ?")
                     request.criterio += "Estado contendo: " & request.uf.Trim & " / "
-                    params(4) = New OleDbParameter("@UF", request.uf.Trim)
+                    params(4) = New SqlClient.SqlParameter("@UF", request.uf.Trim)
                 End If
 
                 If request.cidade.Trim <> "" Then
                     sSql.Append(" AND Cidade_pend LIKE ?")
                     request.criterio += "Cidade contendo: " & request.cidade.Trim & " / "
-                    params(5) = New OleDbParameter("@CIDADE", "%" & Utilitarios.SubstituirAsteriscoPorPorcento(request.cidade.Trim) & "%")
+                    params(5) = New SqlClient.SqlParameter("@CIDADE", "%" & Utilitarios.SubstituirAsteriscoPorPorcento(request.cidade.Trim) & "%")
                 End If
 
                 ' Drops the trailing "/" left by the last " / " separator. With no filter at all,

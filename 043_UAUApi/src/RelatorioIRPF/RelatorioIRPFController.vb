@@ -34,7 +34,7 @@ Namespace RelatorioIRPF
                 ' OLE DB binds "?" placeholders by position, not by name, so this array must list
                 ' company, obra, company, obra in the order they appear in the query; the names
                 ' are ignored.
-                Dim parametros(3) As OleDb.OleDbParameter
+                Dim parametros(3) As SqlClient.SqlParameter
 
                 query.Append("SELECT Pessoas.cpf_pes,")
                 If imprimirNomeFantasia Then
@@ -65,10 +65,10 @@ Namespace RelatorioIRPF
                 query.AppendLine("         AND VendaClientes.Tipo_cven = 0) AS VendaClientes")
                 query.AppendLine("      INNER JOIN Pessoas ON VendaClientes.CodCli = Pessoas.cod_pes")
 
-                parametros(0) = New OleDb.OleDbParameter("@CodigoEmpresa", CodigoEmpresa)
-                parametros(1) = New OleDb.OleDbParameter("@CodigoObra", CodigoObra)
-                parametros(2) = New OleDb.OleDbParameter("@CodigoEmpresa", CodigoEmpresa)
-                parametros(3) = New OleDb.OleDbParameter("@CodigoObra", CodigoObra)
+                parametros(0) = New SqlClient.SqlParameter("@CodigoEmpresa", CodigoEmpresa)
+                parametros(1) = New SqlClient.SqlParameter("@CodigoObra", CodigoObra)
+                parametros(2) = New SqlClient.SqlParameter("@CodigoEmpresa", CodigoEmpresa)
+                parametros(3) = New SqlClient.SqlParameter("@CodigoObra", CodigoObra)
 
                 Return MetodosGerais.RetornaDataSet(query.ToString(), parametros, CommandType.Text).Tables(0)
             Catch ex As Exception
@@ -84,7 +84,7 @@ Namespace RelatorioIRPF
         Private Function PreencherEnderecoPersonalizadoUnidade(CodigoEmpresa As Long, CodigoProduto As Long, CodigoPerson As Long) As DadosEndereco
             Try
                 Dim query As New StringBuilder
-                Dim parametros(2) As OleDb.OleDbParameter
+                Dim parametros(2) As SqlClient.SqlParameter
                 Dim dataTableEnderecoUnidade As DataTable
                 Dim dadosEnderecoUnidade As New DadosEndereco
 
@@ -109,9 +109,9 @@ Namespace RelatorioIRPF
                 query.AppendLine("  AND NumPer_unid = ?")
                 query.AppendLine("  AND Prod_unid = ?")
 
-                parametros(0) = New OleDb.OleDbParameter("@CodigoEmpresa", CodigoEmpresa)
-                parametros(1) = New OleDb.OleDbParameter("@CodigoPerson", CodigoPerson)
-                parametros(2) = New OleDb.OleDbParameter("@CodigoProduto", CodigoProduto)
+                parametros(0) = New SqlClient.SqlParameter("@CodigoEmpresa", CodigoEmpresa)
+                parametros(1) = New SqlClient.SqlParameter("@CodigoPerson", CodigoPerson)
+                parametros(2) = New SqlClient.SqlParameter("@CodigoProduto", CodigoProduto)
 
                 dataTableEnderecoUnidade = MetodosGerais.RetornaDataSet(query.ToString(), parametros, CommandType.Text).Tables(0)
 

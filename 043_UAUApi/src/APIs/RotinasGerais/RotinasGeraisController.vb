@@ -22,7 +22,7 @@ Namespace APIs.RotinasGerais
             Dim resultado As IHttpActionResult
             Dim strLogin As String
             Dim strSql As String
-            Dim oParam(0) As OleDb.OleDbParameter
+            Dim oParam(0) As SqlClient.SqlParameter
 
             Try
                 strLogin = AutenticadorHandler.UsuarioAutenticado()
@@ -38,7 +38,7 @@ Namespace APIs.RotinasGerais
                          "ORDER BY " & _
                             "Empresas.Desc_emp"
 
-                oParam(0) = New OleDb.OleDbParameter("@LOGIN", strLogin)
+                oParam(0) = New SqlClient.SqlParameter("@LOGIN", strLogin)
 
                 resultado = Utilitarios.RetornaDataSetJson(MetodosGerais.RetornaDataSet(strSql, oParam, CommandType.Text))
 
@@ -57,7 +57,7 @@ Namespace APIs.RotinasGerais
         Public Function BuscaProdutos(request As BuscaProdutosRequest) As IHttpActionResult
             Dim resultado As IHttpActionResult
             Dim strSql As String
-            Dim oParam(0) As OleDb.OleDbParameter
+            Dim oParam(0) As SqlClient.SqlParameter
 
             Try
                 AutenticadorHandler.UsuarioAutenticado()
@@ -75,7 +75,7 @@ Namespace APIs.RotinasGerais
                          "ORDER BY " & _
                             "PrdSrv.Descricao_psc"
 
-                oParam(0) = New OleDb.OleDbParameter("@EMPRESA", request.empresa)
+                oParam(0) = New SqlClient.SqlParameter("@EMPRESA", request.empresa)
 
                 resultado = Utilitarios.RetornaDataSetJson(MetodosGerais.RetornaDataSet(strSql, oParam, CommandType.Text))
 
@@ -95,7 +95,7 @@ Namespace APIs.RotinasGerais
             Dim resultado As IHttpActionResult
             Dim strLogin As String
             Dim strSql As String
-            Dim oParam(2) As OleDb.OleDbParameter
+            Dim oParam(2) As SqlClient.SqlParameter
 
             Try
                 strLogin = AutenticadorHandler.UsuarioAutenticado()
@@ -119,9 +119,9 @@ Namespace APIs.RotinasGerais
                             "ORDER BY " & _
                                 "Obras.Descr_obr"
 
-                oParam(0) = New OleDb.OleDbParameter("@LOGIN", strLogin)
-                oParam(1) = New OleDb.OleDbParameter("@EMPRESA", request.empresa)
-                oParam(2) = New OleDb.OleDbParameter("@PRODUTO", request.produto)
+                oParam(0) = New SqlClient.SqlParameter("@LOGIN", strLogin)
+                oParam(1) = New SqlClient.SqlParameter("@EMPRESA", request.empresa)
+                oParam(2) = New SqlClient.SqlParameter("@PRODUTO", request.produto)
 
 
                 resultado = Utilitarios.RetornaDataSetJson(MetodosGerais.RetornaDataSet(strSql, oParam, CommandType.Text))
@@ -140,7 +140,7 @@ Namespace APIs.RotinasGerais
         Public Function BuscaCamposGerais(request As BuscaCamposGeraisRequest) As IHttpActionResult
             Dim resultado As IHttpActionResult
             Dim strSql As String
-            Dim oParam(1) As OleDb.OleDbParameter
+            Dim oParam(1) As SqlClient.SqlParameter
 
             Try
                 AutenticadorHandler.UsuarioAutenticado()
@@ -152,7 +152,7 @@ Namespace APIs.RotinasGerais
                          "WHERE " & _
                          "(Empresa_cpg =  ? )"
 
-                oParam(0) = New OleDb.OleDbParameter("@COD_EMPRESA", request.cod_empresa)
+                oParam(0) = New SqlClient.SqlParameter("@COD_EMPRESA", request.cod_empresa)
 
                 resultado = Utilitarios.RetornaDataSetJson(MetodosGerais.RetornaDataSet(strSql, oParam, CommandType.Text))
 
@@ -361,7 +361,7 @@ Namespace APIs.RotinasGerais
 
             Dim resultado As IHttpActionResult
             Dim strSql As String
-            Dim oParam(1) As OleDb.OleDbParameter
+            Dim oParam(1) As SqlClient.SqlParameter
 
             Try
                 AutenticadorHandler.UsuarioAutenticado()
@@ -376,8 +376,8 @@ Namespace APIs.RotinasGerais
                          "ORDER BY " &
                          "Ordem_cper"
 
-                oParam(0) = New OleDb.OleDbParameter("@EMPRESA", request.empresa)
-                oParam(1) = New OleDb.OleDbParameter("@PRODUTO", request.produto)
+                oParam(0) = New SqlClient.SqlParameter("@EMPRESA", request.empresa)
+                oParam(1) = New SqlClient.SqlParameter("@PRODUTO", request.produto)
 
                 resultado = Utilitarios.RetornaDataSetJson(MetodosGerais.RetornaDataSet(strSql, oParam, CommandType.Text))
 

@@ -3,11 +3,6 @@ Imports Newtonsoft.Json
 
 Namespace UAUApi.Models.Prospect
 Public Class ProspectDoc
-    ''' <summary>
-    ''' Ignored in both directions, so it is never taken from the request body and must be set in
-    ''' code.
-    ''' </summary>
-    <JsonIgnore>
     Public Property numProspect As Integer?
     ''' <summary>
     ''' Nullable, so a missing value fails Required instead of passing as 0.

@@ -1,0 +1,36 @@
+' Customer service (043 Atendimento) on the stand-in: the attendance a 004 manager reads and returns from inside
+' its Using block, and the pendencies of a workflow link with the answers of each step (004 GerPendencia).
+<Collection("Banco")>
+Public Class AtendimentoTests
+    Private ReadOnly _banco As BancoFixture
+
+    Public Sub New(ByVal banco As BancoFixture)
+        _banco = banco
+    End Sub
+
+    <Fact>
+    Public Sub AtendimentoDevolvidoDeDentroDoUsingGuardaSuaLinha()
+        ' Atendimento/ConsultarClienteAtendimento reads the client of the attendance it gets back.
+        _banco.Executar("INSERT INTO Atendimento (Num_atd, CodPes_atd) VALUES (801, 91)")
+        Dim atendimento = New Talledex.UAU.Comp.GerAtendimento().ConsultarAtendimentoPorChave(801)
+        Assert.Equal(1, atendimento.RowCount)
+        Assert.Equal(91, atendimento.CodPes_atd)
+    End Sub
+
+    <Fact>
+    Public Sub PendenciasDoVinculoTrazemAsRespostasDoPassoNumaSoColuna()
+        ' Link 70: step 1 has two answers, step 2 none; link 71 is another workflow's.
+        For Each passo In {(70, 1, "ana", 1), (70, 2, "bia", 2), (71, 1, "ana", 3)}
+            _banco.Executar($"INSERT INTO Pendencia (QuemR_Pen, QdoL_pen, Num_pen, Desc_pen) VALUES ('{passo.Item3}', '2024-01-0{passo.Item4}', {passo.Item4}, 'P{passo.Item4}')")
+            _banco.Executar($"INSERT INTO PassoWorkflowPend (NumVtwf_pwfp, NumPasso_pwfp, QuemRPen_pwfp, QdoLPen_pwfp, NumPen_pwfp) VALUES ({passo.Item1}, {passo.Item2}, '{passo.Item3}', '2024-01-0{passo.Item4}', {passo.Item4})")
+        Next
+        For Each resposta In {(1, "Aprovar"), (2, "Corrigir")}
+            _banco.Executar($"INSERT INTO PassoWorkflowPendRespostas (NumResp_pwpr, NumVtwf_pwpr, NumPasso_pwpr, TipoResp_pwpr, DescrResp_pwpr) VALUES ({resposta.Item1}, 70, 1, 0, '{resposta.Item2}')")
+            _banco.Executar($"INSERT INTO PendenciaPassoWorkflowPendRespostas (NumResp_ppwpr, NumVtwf_ppwpr, NumPasso_ppwpr, TipoResp_ppwpr, QuemRPen_ppwpr, QdoLPen_ppwpr, NumPen_ppwpr) VALUES ({resposta.Item1}, 70, 1, 0, 'ana', '2024-01-01', 1)")
+        Next
+
+        ' As the route Atendimento/ConsultarPendenciasPorNumeroVinculo calls it.
+        Dim pendencias = Talledex.UAU.Comp.MetodosGerais.RetornaDataTable(New Talledex.UAU.Comp.GerPendencia().ConsultarPendencias(70, Nothing, Date.MinValue, 0))
+        Assert.Equal({"1 P1   Aprovar | Corrigir", "2 P2 "}, pendencias.Rows.Cast(Of DataRow)().Select(Function(r) $"{r("NumPasso_pwfp")} {r("Desc_pen")} {r("Reposta")}"))
+    End Sub
+End Class
