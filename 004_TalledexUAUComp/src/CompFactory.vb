@@ -1,6 +1,7 @@
 Imports System.Reflection
 
 Public Class CompFactory
+    Implements Injector.Contracts.IFactoryImplementation
 
     ''' <summary>
     ''' Shared cache, filled on the first call from any instance and reused afterwards.
@@ -20,7 +21,7 @@ Public Class CompFactory
         End If
     End Sub
 
-    Public Function CreateObjectInstance(Of T As Class)(ByVal ParamArray parameters() As Object) As T
+    Public Function CreateObjectInstance(Of T As Class)(ByVal ParamArray parameters() As Object) As T Implements Injector.Contracts.IFactoryImplementation.CreateObjectInstance
         ' If several types match T, the first in GetTypes order is used.
         LoadTypesCurrentAssembly()
 
@@ -43,7 +44,7 @@ Public Class CompFactory
         End If
     End Function
 
-    Public Function ImplementedInterface(Of I)() As Boolean
+    Public Function ImplementedInterface(Of I)() As Boolean Implements Injector.Contracts.IFactoryImplementation.ImplementedInterface
         LoadTypesCurrentAssembly()
         ' verifica a implementação da interface
         Dim instanceFactory As List(Of Type) = FactoryTypes.Where(Function(x) GetType(I).IsAssignableFrom(x)).ToList()

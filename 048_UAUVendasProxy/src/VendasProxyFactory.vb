@@ -1,5 +1,6 @@
 Imports UAU.VendasProxy.CalculoParcela
 Public Class VendasProxyFactory
+    Implements Talledex.UAU.Injector.Contracts.IFactoryImplementation
     ''' <summary>
     ''' Shared cache of the concrete, non-generic-definition types in this assembly, filled on
     ''' first use and reused by every instance.
@@ -18,7 +19,7 @@ Public Class VendasProxyFactory
         End If
     End Sub
 
-    Function CreateObjectInstance(Of T As Class)(ParamArray parameters As Object()) As T
+    Function CreateObjectInstance(Of T As Class)(ParamArray parameters As Object()) As T Implements Talledex.UAU.Injector.Contracts.IFactoryImplementation.CreateObjectInstance
         LoadTypesCurrentAssembly()
         ' The first assignable type in GetTypes order wins, so with several implementations of
         ' T the caller cannot choose which one is built.
@@ -34,7 +35,7 @@ Public Class VendasProxyFactory
             Return Nothing
         End If
     End Function
-    Public Function ImplementedInterface(Of I)() As Boolean
+    Public Function ImplementedInterface(Of I)() As Boolean Implements Talledex.UAU.Injector.Contracts.IFactoryImplementation.ImplementedInterface
         LoadTypesCurrentAssembly()
         Dim types = FactoryTypes.Where(Function(x) GetType(I).IsAssignableFrom(x)).ToList()
         Return types.Count > 0

@@ -191,6 +191,12 @@ Namespace UAU.DAL
 
                 End If
                 cmd.Execute()
+                ' An output parameter (the identity an insert's SELECT hands back) goes back into the Info.
+                For Each parametro As Parameter In cmd.Parameters
+                    If parametro.Direction = ParameterDirectionEnum.adParamOutput OrElse parametro.Direction = ParameterDirectionEnum.adParamInputOutput Then
+                        classeInfo.SetValueColumn(parametro.Name.Replace("@", ""), parametro.Value)
+                    End If
+                Next
                 SetCommand(cmd, typeCmd)
             Catch
                 Throw
