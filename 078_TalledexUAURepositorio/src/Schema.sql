@@ -61,6 +61,58 @@ CREATE TABLE [CodigoServicoFiscalPrefeitura] (
     [CarregarCEIDaObra_csfp] BIT,
     PRIMARY KEY ([Num_csfp])
 );
+CREATE TABLE [VwContab_DecimoTerceiroRubrica] (
+    [Liquido] INT,
+    [EmpresaLot] SMALLINT,
+    [EmpresaContab] SMALLINT,
+    [EmpresaPagamento] SMALLINT,
+    [EmpresaProc] SMALLINT,
+    [ObraLot] VARCHAR(5),
+    [ObraContab] VARCHAR(5),
+    [ObraPagamento] VARCHAR(5),
+    [ObraProc] VARCHAR(5),
+    [DataFolha] DATETIME,
+    [TipoFolha] VARCHAR(15),
+    [Valor] NUMERIC(38,6),
+    [Valor_Pag] NUMERIC(38,6),
+    [CAP] VARCHAR(30),
+    [Tipo_PD] VARCHAR(1),
+    [Retencao_PD] BIT,
+    [CodProvDesc] SMALLINT,
+    [NumProc] INT,
+    [NumProcPDC] INT,
+    [Cod_pes] INT,
+    [Nome_pes] VARCHAR(150),
+    [Reintegrado] TINYINT,
+    [Tipo] VARCHAR(54),
+    [Ord] INT,
+    [DescCap] VARCHAR(50),
+    [DataPgto] DATETIME,
+    [NumCapRH] INT,
+    [NumResFer] INT,
+    [DataAnoAqFerias] DATETIME,
+    [DataRetorno] DATETIME,
+    [NumReintegracao] INT,
+    [DataRescisao] DATETIME,
+    [ContabilizaPagadora_CapEmp] BIT,
+    [Tipo_RatRes] INT,
+    [Complementar_Res] INT
+);
+CREATE TABLE [GraficoParametro] (
+    [Parametro_gfp] VARCHAR(50),
+    [NumEtc_gfp] INT,
+    [NumCons_gfp] INT,
+    [NumEcg_gfp] INT,
+    [Tipo_gfp] TINYINT,
+    [Descr_gfp] VARCHAR(250),
+    [ValorDef_gfp] NTEXT,
+    [IntExtCons_gfp] TINYINT,
+    [IntExtEstrut_gfp] TINYINT,
+    [ConsParam_gfp] TINYINT,
+    [Restrito_gfp] BIT,
+    [MultiSelecao_gfp] BIT,
+    PRIMARY KEY ([IntExtCons_gfp], [IntExtEstrut_gfp], [NumCons_gfp], [NumEcg_gfp], [NumEtc_gfp], [Parametro_gfp])
+);
 CREATE TABLE [ComprasSI] (
     [Sequencia_csi] INT,
     [Empresa_csi] SMALLINT,
@@ -121,6 +173,9 @@ CREATE TABLE [ContratoSocialSocioEmpresa] (
     [InsumoPlanejado_csse] VARCHAR(10),
     [Item_csse] VARCHAR(20),
     [Comp_csse] VARCHAR(20),
+    [CodPesRepLegal_csse] INT,
+    [Produto_csse] INT,
+    [Contrato_csse] INT,
     PRIMARY KEY ([EmpresaSocia_csse], [Empresa_csse])
 );
 CREATE TABLE [ControleNormas] (
@@ -291,6 +346,124 @@ CREATE TABLE [IntegracaoEmpresaFilialHCM] (
     [UsrAlteracao_iefh] VARCHAR(8),
     [DtAlteracao_iefh] DATETIME,
     PRIMARY KEY ([Num_iefh])
+);
+CREATE TABLE [ItensNotaFiscalEntProduto] (
+    [Empresa_infep] SMALLINT,
+    [NumNfe_infep] INT,
+    [Num_infep] INT,
+    [NumProd_infep] VARCHAR(60),
+    [DescrProd_infep] VARCHAR(1000),
+    [Unid_infep] VARCHAR(5),
+    [Qtde_infep] NUMERIC(18,6),
+    [ValUnit_infep] NUMERIC(18,6),
+    [PorcDescProd_infep] NUMERIC(18,6),
+    [ValTotProd_infep] NUMERIC(18,6),
+    [PorcIPI_Infep] NUMERIC(18,6),
+    [ValIpi_infep] NUMERIC(18,6),
+    [IpiIncideICMS_infep] TINYINT,
+    [PorcICMS_Infep] NUMERIC(18,6),
+    [PorcReduc_Infep] NUMERIC(18,15),
+    [ValBaseIcms_Infep] NUMERIC(18,6),
+    [ValIcmsProd_infep] NUMERIC(18,6),
+    [St_infep] VARCHAR(3),
+    [ClassFisc_infep] VARCHAR(20),
+    [ValOutras_infep] NUMERIC(18,6),
+    [ValIsenta_infep] NUMERIC(18,6),
+    [NCM_infep] VARCHAR(8),
+    [CFOP_infep] VARCHAR(7),
+    [CreditaIPI_infep] BIT,
+    [PorcReducIPI_infep] NUMERIC(18,6),
+    [ValBaseIPI_infep] NUMERIC(18,6),
+    [ValOutrasIPI_infep] NUMERIC(18,6),
+    [ValIsentaIPI_infep] NUMERIC(18,6),
+    [ValFrete_infep] NUMERIC(18,6),
+    [ValSeguro_infep] NUMERIC(18,6),
+    [ValDespAcess_infep] NUMERIC(18,6),
+    [ValDesconto_infep] NUMERIC(18,6),
+    [ValBaseICMSFrete_infep] NUMERIC(18,6),
+    [ValICMSFrete_infep] NUMERIC(18,6),
+    [ValOutrasFrete_infep] NUMERIC(18,6),
+    [ValIsentaFrete_infep] NUMERIC(18,6),
+    [ValBaseICMSSeguro_infep] NUMERIC(18,6),
+    [ValICMSSeguro_infep] NUMERIC(18,6),
+    [ValOutrasSeguro_infep] NUMERIC(18,6),
+    [ValIsentaSeguro_infep] NUMERIC(18,6),
+    [ValBaseICMSDespAcess_infep] NUMERIC(18,6),
+    [ValICMSDespAcess_infep] NUMERIC(18,6),
+    [ValOutrasDespAcess_infep] NUMERIC(18,6),
+    [ValIsentaDespAcess_infep] NUMERIC(18,6),
+    [ValBaseICMSSub_infep] NUMERIC(18,6),
+    [ValICMSSub_infep] NUMERIC(18,6),
+    [PorcICMSSub_infep] NUMERIC(18,6),
+    [Tipo_infep] VARCHAR(3),
+    [NumSTPis_infep] INT,
+    [NumSTCofins_infep] INT,
+    [ValBasePisCredito_infep] NUMERIC(18,6),
+    [PorcPisCredito_infep] NUMERIC(18,15),
+    [ValPisCredito_infep] NUMERIC(18,6),
+    [ValBaseCofinsCredito_infep] NUMERIC(18,6),
+    [PorcCofinsCredito_infep] NUMERIC(18,15),
+    [ValCofinsCredito_infep] NUMERIC(18,6),
+    [NaturezaCredito_infep] VARCHAR(2),
+    [STPis_infep] VARCHAR(3),
+    [STCofins_infep] VARCHAR(3),
+    [NumSTIcms_infep] INT,
+    [ValTotBaseICMS_infep] NUMERIC(21,6),
+    [ValTotICMS_infep] NUMERIC(21,6),
+    [ValTotOutras_infep] NUMERIC(21,6),
+    [ValTotIsenta_infep] NUMERIC(21,6),
+    [CodigoEAN_infep] VARCHAR(20),
+    [ModalidadeBaseICMS_infep] TINYINT,
+    [ModalidadeBaseICMSSub_infep] TINYINT,
+    [PorcMargemICMSSub_infep] NUMERIC(8,5),
+    [PorcReducICMSSub_infep] NUMERIC(8,5),
+    [StIPI_infep] VARCHAR(3),
+    [MotivoDesoneracaoICMS_infep] TINYINT,
+    [CodNatOper_infep] VARCHAR(10),
+    [NumSTIpi_infep] INT,
+    [NumApi_infep] SMALLINT,
+    [CEST_infep] VARCHAR(7),
+    [NumCSOSN_infep] INT,
+    [CSOSN_infep] VARCHAR(3),
+    [OrigemProduto_infep] TINYINT,
+    [PorcCreditoSimplesNacional_infep] NUMERIC(18,15),
+    [ValCreditoSimplesNacional_infep] NUMERIC(18,6),
+    [ValBaseIPIFrete_infep] NUMERIC(18,6),
+    [ValIPIFrete_infep] NUMERIC(18,6),
+    [ValOutrasIPIFrete_infep] NUMERIC(18,6),
+    [ValIsentaIPIFrete_infep] NUMERIC(18,6),
+    [ValBaseIPISeguro_infep] NUMERIC(18,6),
+    [ValIPISeguro_infep] NUMERIC(18,6),
+    [ValOutrasIPISeguro_infep] NUMERIC(18,6),
+    [ValIsentaIPISeguro_infep] NUMERIC(18,6),
+    [ValBaseIPIDespAcess_infep] NUMERIC(18,6),
+    [ValIPIDespAcess_infep] NUMERIC(18,6),
+    [ValOutrasIPIDespAcess_infep] NUMERIC(18,6),
+    [ValIsentaIPIDespAcess_infep] NUMERIC(18,6),
+    [ValTotBaseIPI_infep] NUMERIC(21,6),
+    [ValTotIPI_infep] NUMERIC(21,6),
+    [ValTotOutrasIPI_infep] NUMERIC(21,6),
+    [ValTotIsentaIPI_infep] NUMERIC(21,6),
+    [NumMscPlc_infep] SMALLINT,
+    [AnoPlc_infep] SMALLINT,
+    [ContaPlc_infep] VARCHAR(25),
+    [STCBS_infep] VARCHAR(3),
+    [NumSTCBS_infep] INT,
+    [ClassTribCBS_infep] VARCHAR(6),
+    [NumCTCBS_infep] INT,
+    [PorcCBS_infep] NUMERIC(18,15),
+    [PorcCBSEfetiva_infep] NUMERIC(18,15),
+    [PorcIBSUF_infep] NUMERIC(18,15),
+    [PorcIBSUFEfetiva_infep] NUMERIC(18,15),
+    [PorcIBSMunicipio_infep] NUMERIC(18,15),
+    [PorcIBSMunicipioEfetiva_infep] NUMERIC(18,15),
+    [ValBaseCBSIBS_infep] NUMERIC(18,2),
+    [ValCBS_infep] NUMERIC(18,2),
+    [ValIBSUF_infep] NUMERIC(18,2),
+    [ValIBSMunicipio_infep] NUMERIC(18,2),
+    [PorcentReducaoCBS_infep] NUMERIC(18,15),
+    [PorcentReducaoIBS_infep] NUMERIC(18,15),
+    PRIMARY KEY ([Empresa_infep], [NumNfe_infep], [Num_infep])
 );
 CREATE TABLE [ItensRequisicaoEstoqueMob] (
     [NumReqEst_reitens] BIGINT,
@@ -2309,6 +2482,18 @@ CREATE TABLE [CalculoReajuste] (
     [NumMovF_CalReaj] INT,
     PRIMARY KEY ([DataFolha_CalReaj], [NumCapRH_CalReaj])
 );
+CREATE TABLE [CampanhaDescontoAliquotas] (
+    [Num_cda] INT IDENTITY(1,1),
+    [NumCd_cda] INT,
+    [Tipo_cda] INT,
+    [TipoObra_cda] TINYINT,
+    [ParcelaInicial_cda] SMALLINT,
+    [ParcelaFinal_cda] SMALLINT,
+    [PorcDesconto_cda] NUMERIC(18,15),
+    [TipoDesconto_cda] TINYINT,
+    [AteHabiteSe_cda] BIT,
+    PRIMARY KEY ([Num_cda])
+);
 CREATE TABLE [CampanhaDescontoCategoriasDeProduto] (
     [Num_cdc] INT IDENTITY(1,1),
     [NumCd_cdc] INT,
@@ -3164,6 +3349,23 @@ CREATE TABLE [Composicoes] (
     [PorcTotPrecoUnitReducao_comp] NUMERIC(5,2),
     PRIMARY KEY ([Cod_comp])
 );
+CREATE TABLE [CompInsMatriz] (
+    [Empresa_CinsM] SMALLINT,
+    [Obra_CinsM] VARCHAR(5),
+    [Item_CInsM] VARCHAR(50),
+    [Serv_CInsM] VARCHAR(10),
+    [Prod_CInsM] INT,
+    [Contrato_CInsM] INT,
+    [Ins_CinsM] VARCHAR(10),
+    [Coef_CinsM] NUMERIC(18,6),
+    [Preco_CInsM] NUMERIC(18,6),
+    [UsrCad_CinsM] VARCHAR(8),
+    [DataCad_CInsM] DATETIME,
+    [UsrAlt_CInsM] VARCHAR(8),
+    [DataAlt_CInsM] DATETIME,
+    [Anexos_CInsM] TINYINT,
+    PRIMARY KEY ([Contrato_CInsM], [Empresa_CinsM], [Ins_CinsM], [Item_CInsM], [Obra_CinsM], [Prod_CInsM], [Serv_CInsM])
+);
 CREATE TABLE [ComposicoesSGQ] (
     [CodComp_comp] VARCHAR(10),
     [Crite_comp] VARCHAR(255),
@@ -3366,6 +3568,32 @@ CREATE TABLE [ConfigFinanceiroGrupoDeEmpresa] (
     [ControlarRetencaoContratual_cfge] INT,
     [InformarDiffValorProcNotaFiscal_cfge] INT,
     [RetencaoEmProcessoPor_cfge] INT,
+    PRIMARY KEY ([CodGrpEmp_cfge])
+);
+CREATE TABLE [ConfigFiscalGrupoDeEmpresa] (
+    [CodGrpEmp_cfge] VARCHAR(30),
+    [NaoTerItensDuplicadoNota_cfge] TINYINT,
+    [NaoVincularMesmoDocFiscal_cfge] TINYINT,
+    [DesconsiderarZeroAEsquerda_cfge] TINYINT,
+    [RegimeTributario_cfge] TINYINT,
+    [AliquotaSimples_cfge] NUMERIC(18,6),
+    [OpcaoSimples_cfge] TINYINT,
+    [DataInclusaoSimples_cfge] DATETIME,
+    [ValMinINSS_cfge] NUMERIC(18,6),
+    [ValMinIRRF_cfge] NUMERIC(18,6),
+    [ValMinPIS_cfge] NUMERIC(18,6),
+    [ValMinCOFINS_cfge] NUMERIC(18,6),
+    [ValMinCSLL_cfge] NUMERIC(18,6),
+    [ValMinISS_cfge] NUMERIC(18,6),
+    [ValMinCSRF_cfge] NUMERIC(18,6),
+    [Provisionamento_cfge] TINYINT,
+    [NumApiEntrada_cfge] SMALLINT,
+    [NumApiSaida_cfge] SMALLINT,
+    [NumApiEntradaServ_cfge] SMALLINT,
+    [NumApiSaidaServ_cfge] SMALLINT,
+    [TipoContribuinteICMS_cfge] TINYINT,
+    [CodigoArb_cfge] VARCHAR(8),
+    [CalculoICMSDesonerado_cfge] TINYINT,
     PRIMARY KEY ([CodGrpEmp_cfge])
 );
 CREATE TABLE [ConfigGestaoFinImob] (
@@ -6987,6 +7215,7 @@ CREATE TABLE [InstrutorTreinamento] (
     [NumSol_InstTr] INT,
     [CodPes_InstTr] INT,
     [CargaHor_InstTr] INT,
+    [Observação_InstTr] VARCHAR(255),
     [Anexos_InstTr] TINYINT,
     PRIMARY KEY ([CodPes_InstTr], [Emp_InstTr], [NumSol_InstTr])
 );
@@ -14562,6 +14791,43 @@ CREATE TABLE [VwContab_AdiantamentoLiquido] (
     [Tipo_RatRes] INT,
     [Complementar_Res] INT
 );
+CREATE TABLE [VwContab_AdiantamentoRubrica] (
+    [Liquido] INT,
+    [EmpresaLot] SMALLINT,
+    [EmpresaContab] SMALLINT,
+    [EmpresaPagamento] SMALLINT,
+    [EmpresaProc] SMALLINT,
+    [ObraLot] VARCHAR(5),
+    [ObraContab] VARCHAR(5),
+    [ObraPagamento] VARCHAR(5),
+    [ObraProc] VARCHAR(5),
+    [DataFolha] DATETIME,
+    [TipoFolha] VARCHAR(22),
+    [Valor] NUMERIC(38,6),
+    [Valor_Pag] NUMERIC(38,6),
+    [CAP] VARCHAR(30),
+    [Tipo_PD] VARCHAR(1),
+    [Retencao_PD] BIT,
+    [CodProvDesc] SMALLINT,
+    [NumProc] INT,
+    [NumProcPDC] INT,
+    [Cod_pes] INT,
+    [Nome_pes] VARCHAR(150),
+    [Reintegrado] INT,
+    [Tipo] VARCHAR(36),
+    [Ord] INT,
+    [DescCap] VARCHAR(50),
+    [DataPgto] DATETIME,
+    [NumCapRH] INT,
+    [NumResFer] INT,
+    [DataAnoAqFerias] DATETIME,
+    [DataRetorno] DATETIME,
+    [NumReintegracao] INT,
+    [DataRescisao] DATETIME,
+    [ContabilizaPagadora_CapEmp] BIT,
+    [Tipo_RatRes] INT,
+    [Complementar_Res] INT
+);
 CREATE TABLE [VwContab_CalculoLiquido] (
     [Liquido] INT,
     [EmpresaLot] SMALLINT,
@@ -15053,6 +15319,23 @@ CREATE TABLE [NotaFiscalEntTotalServico] (
     [CSLLPossuiDiferencaXML_nfets] BIT,
     [INSSPossuiDiferencaXML_nfets] BIT,
     [PorcCBS_nfets] NUMERIC(18,15),
+    [PorcCBSEfetiva_nfets] NUMERIC(18,15),
+    [PorcIBSUF_nfets] NUMERIC(18,15),
+    [PorcIBSUFEfetiva_nfets] NUMERIC(18,15),
+    [PorcIBSMunicipio_nfets] NUMERIC(18,15),
+    [PorcIBSMunicipioEfetiva_nfets] NUMERIC(18,15),
+    [ValBaseCBSIBS_nfets] NUMERIC(18,2),
+    [ValCBS_nfets] NUMERIC(18,2),
+    [ValIBSUF_nfets] NUMERIC(18,2),
+    [ValIBSMunicipio_nfets] NUMERIC(18,2),
+    [NumCimpCBS_nfets] INT,
+    [NumCimpIBSUF_nfets] INT,
+    [NumCimpIBSMun_nfets] INT,
+    [PorcentReducaoCBS_nfets] NUMERIC(18,15),
+    [PorcentReducaoIBS_nfets] NUMERIC(18,15),
+    [CodImpostoCBS_nfets] VARCHAR(10),
+    [CodImpostoIBSUF_nfets] VARCHAR(10),
+    [CodImpostoIBSMun_nfets] VARCHAR(10),
     PRIMARY KEY ([Empresa_nfets], [NumNfe_nfets])
 );
 CREATE TABLE [NotasFiscaisEnt] (
@@ -15815,7 +16098,34 @@ CREATE TABLE [ConfigCobrancaAuto] (
     [DataCalculoIgualProrrogacao_cca] BIT,
     [SomenteParcCorrecaoProRata_cca] BIT,
     [NaoIncluirParcStatusEmBanco_cca] BIT,
+    [ExcluirBoletosExpirados_cca] BIT,
+    [UtilizarFiltrosGeracaoCarne_cca] BIT,
+    [QtdeMesesGeracaoBoletoFiltro_cca] SMALLINT,
+    [NaoInserirVendasComParcAtrasoFiltro_cca] BIT,
+    [DiasCarenciaParcEmAtrasoFiltro_cca] SMALLINT,
+    [NaoBuscarParcAposViradaFiltro_cca] BIT,
+    [DataCad_cca] DATETIME,
+    [UsrCad_cca] VARCHAR(8),
+    [AtInat_cca] TINYINT,
+    [UtilizarPadraoCobrancaDaObra_cca] BIT,
+    [UtilizarPadraoCobrancaAvulsoDaObra_cca] BIT,
+    [ExecutarRecorrente_cca] BIT,
+    [QtdeDiasVendasCriadas_cca] SMALLINT,
+    [NaoUtilizaRegistroOnline] BIT,
+    [Antecipado_cca] BIT,
+    [ValidarTermo_cca] BIT,
+    [SoAgrupaVendaVinc_cca] BIT,
     PRIMARY KEY ([Num_cca])
+);
+CREATE TABLE [ConfigCadObrigatorio] (
+    [Processo_Obrig] SMALLINT,
+    [Tabela_Obrig] VARCHAR(100),
+    [Descricao_Obrig] VARCHAR(150),
+    [Extensao_Obrig] VARCHAR(20),
+    [UsrAlt_Obrig] VARCHAR(8),
+    [DataAlt_Obrig] DATETIME,
+    [Anexos_Obrig] TINYINT,
+    PRIMARY KEY ([Processo_Obrig], [Tabela_Obrig])
 );
 CREATE TABLE [ConfigEmpresas] (
     [CodEmp_cfg] SMALLINT,
@@ -17243,6 +17553,11 @@ CREATE TABLE [ItensPatLoc] (
     [CodRespEq_ItensLoc] INT,
     [DataRespEq_ItensLoc] DATETIME,
     [CodLocArm_ItensLoc] VARCHAR(10),
+    [PrecoLoc_ItensLoc] NUMERIC(18,6),
+    [QtdeTempoLoc_ItensLoc] NUMERIC(18,6),
+    [ValorAcresc_ItensLoc] NUMERIC(18,6),
+    [ValorDesc_ItensLoc] NUMERIC(18,6),
+    [ValorTotal_ItensLoc] NUMERIC(37,12),
     PRIMARY KEY ([CodLoc_ItensLoc], [EmpLoc_ItensLoc], [NumPat_ItensLoc], [ObraLoc_ItensLoc])
 );
 CREATE TABLE [LogWebhook] (
@@ -17314,7 +17629,18 @@ CREATE TABLE [ManifestoEletronico] (
     [CapacidadeKGVeiculoReboque_me] INT,
     [CapacidadeM3VeiculoReboque_me] INT,
     [UFVeiculoReboque_me] VARCHAR(2),
-    [TipoCarroceriaReboque_me] VARCHAR(2)
+    [TipoCarroceriaReboque_me] VARCHAR(2),
+    [Empresa_me] SMALLINT,
+    [Num_me] INT,
+    [NumMDFe_me] VARCHAR(20),
+    [DataEmis_me] DATETIME,
+    [DataViagem_me] DATETIME,
+    [NumMnf_me] INT,
+    [Serie_me] VARCHAR(5),
+    [TipoEmitente_me] TINYINT,
+    [TipoTransportador_me] TINYINT,
+    [UFDescarregamento_me] VARCHAR(5),
+    PRIMARY KEY ([Empresa_me], [Num_me])
 );
 CREATE TABLE [MapaOrcamentoAtualizado] (
     [ValTotRecContrPeriodoDescontoCusta_moa] NUMERIC(18,6),
@@ -17915,6 +18241,52 @@ CREATE TABLE [ParcProcIntegracao] (
     [PixTxid_proc] VARCHAR(36),
     PRIMARY KEY ([Empresa_Proc], [NumParc_Proc], [Num_Proc], [Obra_Proc])
 );
+CREATE TABLE [PendenciaFinanceiraHCMRateio] (
+    [Num_pfhr] INT IDENTITY(1,1),
+    [NumPfh_pfhr] INT,
+    [DhiPen_pfhr] NUMERIC(14,6),
+    [TipTit_pfhr] VARCHAR(3),
+    [CodFor_pfhr] INT,
+    [CodRat_pfhr] INT,
+    [CodCcu_pfhr] VARCHAR(18),
+    [CodPrj_pfhr] INT,
+    [CodFas_pfhr] SMALLINT,
+    [CodRed_pfhr] INT,
+    [CtaFin_pfhr] INT,
+    [TipTis_pfhr] VARCHAR(3),
+    [CodCif_pfhr] SMALLINT,
+    [CodTrs_pfhr] VARCHAR(5),
+    [SerNfi_pfhr] VARCHAR(3),
+    [VncTit_pfhr] DATETIME,
+    [TipCol_pfhr] SMALLINT,
+    [NumCad_pfhr] INT,
+    [CodCal_pfhr] INT,
+    [IniPer_pfhr] DATETIME,
+    [IniFer_pfhr] DATETIME,
+    [DatDem_pfhr] DATETIME,
+    [CodDep_pfhr] SMALLINT,
+    [CodSin_pfhr] SMALLINT,
+    [RatGps_pfhr] INT,
+    [StsOpr_pfhr] VARCHAR(1),
+    [TipAgr_pfhr] VARCHAR(1),
+    [CodNtg_pfhr] SMALLINT,
+    [ValRat_pfhr] NUMERIC(15,2),
+    [NumTit_pfhr] VARCHAR(30),
+    [OriGps_pfhr] SMALLINT,
+    [CodOem_pfhr] INT,
+    [DatEnt_pfhr] DATETIME,
+    [DatEmi_pfhr] DATETIME,
+    [ModPag_pfhr] VARCHAR(1),
+    [FilSap_pfhr] INT,
+    [TipCif_pfhr] SMALLINT,
+    [CodUsu_pfhr] BIGINT,
+    [UsrCad_pfhr] VARCHAR(8),
+    [DtCad_pfhr] DATETIME,
+    [Status_pfhr] TINYINT,
+    [LogErros_pfhr] TEXT,
+    [Anexos_pfhr] TINYINT,
+    PRIMARY KEY ([Num_pfhr])
+);
 CREATE TABLE [Parc_Proc] (
     [Empresa_proc] SMALLINT,
     [Obra_Proc] VARCHAR(5),
@@ -18145,6 +18517,28 @@ CREATE TABLE [PixTransacaoCob] (
     [DataCalculo_Ptc] DATETIME,
     [TipoTransacao_Ptc] BIT,
     PRIMARY KEY ([Id_Ptc])
+);
+CREATE TABLE [PlanVenProd] (
+    [Empresa_pv] SMALLINT,
+    [Obra_pv] VARCHAR(5),
+    [Mes_pv] DATETIME,
+    [Prod_pv] INT,
+    [Contrato_pv] INT,
+    [Plano_pv] VARCHAR(6),
+    [NVen_pv] INT,
+    [DtVen_pv] DATETIME,
+    [Qdade_pv] NUMERIC(18,6),
+    [Preco_pv] NUMERIC(18,6),
+    [QtdeVen_pv] NUMERIC(18,6),
+    [ObraSi_pv] VARCHAR(5),
+    [InsumoSI_pv] VARCHAR(10),
+    [Anexos_pv] TINYINT,
+    [UsrCad_pv] VARCHAR(8),
+    [DataCad_pv] DATETIME,
+    [EmpresaSi_pv] SMALLINT,
+    [NumVenda_pv] INT,
+    [Status_pv] TINYINT,
+    PRIMARY KEY ([Contrato_pv], [DtVen_pv], [Empresa_pv], [Mes_pv], [NVen_pv], [Obra_pv], [Plano_pv], [Prod_pv])
 );
 CREATE TABLE [Planilha] (
     [Empresa_pla] SMALLINT,
@@ -19738,6 +20132,17 @@ CREATE TABLE [CategSetTributacao] (
     [DataAlt_catImp] DATETIME,
     PRIMARY KEY ([CodEmpreeSet_catImp], [CodTipoTrib_catImp], [EmpSet_catImp], [NumContEmpreeSet_catImp], [NumSet_catImp], [TipoImposto_catImp])
 );
+CREATE TABLE [HistoricoPrecoInsGeral] (
+    [Num_hpig] INT IDENTITY(1,1),
+    [PrecoAnt_hpig] NUMERIC(18,6),
+    [PrecoPos_hpig] NUMERIC(18,6),
+    [DataAlt_hpig] DATETIME,
+    [Origem_hpig] TINYINT,
+    [DescrOrigem_hpig] VARCHAR(500),
+    [UsrAlt_hpig] VARCHAR(8),
+    [CodIns_hpig] VARCHAR(10),
+    PRIMARY KEY ([Num_hpig])
+);
 CREATE TABLE [HistoricoPrecoOrcamento] (
     [Num_hpo] INT IDENTITY(1,1),
     [PrecoAnt_hpo] NUMERIC(18,6),
@@ -20527,4 +20932,528 @@ RETURNS TABLE AS RETURN (
            ON Lanc.Conta_lf = Conta_plc OR Lanc.Conta_lf LIKE Conta_plc + '.%'
     WHERE NumMsc_plc = @NumMsc AND Ano_plc = @Ano
     GROUP BY NumMsc_plc, Ano_plc, Conta_plc, Tipo_plc
+);
+-- The same balances of each work of the entries (Obra; SPED's cost centres), with the account's ResCnt_plc.
+CREATE FUNCTION [Fn_PlanoDeContasAnual_SPED] (@NumMsc SMALLINT, @Empresas VARCHAR(MAX), @Ano SMALLINT, @Mes TINYINT, @EmpresaObra VARCHAR(MAX))
+RETURNS TABLE AS RETURN (
+    SELECT NumMsc_plc, Ano_plc, Conta_plc, Tipo_plc, ResCnt_plc, Obra,
+           SUM(CASE WHEN Mes = 0 THEN Valor ELSE 0 END) AS Saldo00,
+           SUM(CASE WHEN Mes <= 1 AND Mes <= @Mes THEN Valor ELSE 0 END) AS Saldo01,
+           SUM(CASE WHEN Mes <= 2 AND Mes <= @Mes THEN Valor ELSE 0 END) AS Saldo02,
+           SUM(CASE WHEN Mes <= 3 AND Mes <= @Mes THEN Valor ELSE 0 END) AS Saldo03,
+           SUM(CASE WHEN Mes <= 4 AND Mes <= @Mes THEN Valor ELSE 0 END) AS Saldo04,
+           SUM(CASE WHEN Mes <= 5 AND Mes <= @Mes THEN Valor ELSE 0 END) AS Saldo05,
+           SUM(CASE WHEN Mes <= 6 AND Mes <= @Mes THEN Valor ELSE 0 END) AS Saldo06,
+           SUM(CASE WHEN Mes <= 7 AND Mes <= @Mes THEN Valor ELSE 0 END) AS Saldo07,
+           SUM(CASE WHEN Mes <= 8 AND Mes <= @Mes THEN Valor ELSE 0 END) AS Saldo08,
+           SUM(CASE WHEN Mes <= 9 AND Mes <= @Mes THEN Valor ELSE 0 END) AS Saldo09,
+           SUM(CASE WHEN Mes <= 10 AND Mes <= @Mes THEN Valor ELSE 0 END) AS Saldo10,
+           SUM(CASE WHEN Mes <= 11 AND Mes <= @Mes THEN Valor ELSE 0 END) AS Saldo11,
+           SUM(CASE WHEN Mes <= 12 AND Mes <= @Mes THEN Valor ELSE 0 END) AS Saldo12,
+           SUM(CASE WHEN Mes = 1 AND Mes <= @Mes AND Valor > 0 THEN Valor ELSE 0 END) AS Cred01,
+           SUM(CASE WHEN Mes = 2 AND Mes <= @Mes AND Valor > 0 THEN Valor ELSE 0 END) AS Cred02,
+           SUM(CASE WHEN Mes = 3 AND Mes <= @Mes AND Valor > 0 THEN Valor ELSE 0 END) AS Cred03,
+           SUM(CASE WHEN Mes = 4 AND Mes <= @Mes AND Valor > 0 THEN Valor ELSE 0 END) AS Cred04,
+           SUM(CASE WHEN Mes = 5 AND Mes <= @Mes AND Valor > 0 THEN Valor ELSE 0 END) AS Cred05,
+           SUM(CASE WHEN Mes = 6 AND Mes <= @Mes AND Valor > 0 THEN Valor ELSE 0 END) AS Cred06,
+           SUM(CASE WHEN Mes = 7 AND Mes <= @Mes AND Valor > 0 THEN Valor ELSE 0 END) AS Cred07,
+           SUM(CASE WHEN Mes = 8 AND Mes <= @Mes AND Valor > 0 THEN Valor ELSE 0 END) AS Cred08,
+           SUM(CASE WHEN Mes = 9 AND Mes <= @Mes AND Valor > 0 THEN Valor ELSE 0 END) AS Cred09,
+           SUM(CASE WHEN Mes = 10 AND Mes <= @Mes AND Valor > 0 THEN Valor ELSE 0 END) AS Cred10,
+           SUM(CASE WHEN Mes = 11 AND Mes <= @Mes AND Valor > 0 THEN Valor ELSE 0 END) AS Cred11,
+           SUM(CASE WHEN Mes = 12 AND Mes <= @Mes AND Valor > 0 THEN Valor ELSE 0 END) AS Cred12,
+           SUM(CASE WHEN Mes = 1 AND Mes <= @Mes AND Valor < 0 THEN -Valor ELSE 0 END) AS Deb01,
+           SUM(CASE WHEN Mes = 2 AND Mes <= @Mes AND Valor < 0 THEN -Valor ELSE 0 END) AS Deb02,
+           SUM(CASE WHEN Mes = 3 AND Mes <= @Mes AND Valor < 0 THEN -Valor ELSE 0 END) AS Deb03,
+           SUM(CASE WHEN Mes = 4 AND Mes <= @Mes AND Valor < 0 THEN -Valor ELSE 0 END) AS Deb04,
+           SUM(CASE WHEN Mes = 5 AND Mes <= @Mes AND Valor < 0 THEN -Valor ELSE 0 END) AS Deb05,
+           SUM(CASE WHEN Mes = 6 AND Mes <= @Mes AND Valor < 0 THEN -Valor ELSE 0 END) AS Deb06,
+           SUM(CASE WHEN Mes = 7 AND Mes <= @Mes AND Valor < 0 THEN -Valor ELSE 0 END) AS Deb07,
+           SUM(CASE WHEN Mes = 8 AND Mes <= @Mes AND Valor < 0 THEN -Valor ELSE 0 END) AS Deb08,
+           SUM(CASE WHEN Mes = 9 AND Mes <= @Mes AND Valor < 0 THEN -Valor ELSE 0 END) AS Deb09,
+           SUM(CASE WHEN Mes = 10 AND Mes <= @Mes AND Valor < 0 THEN -Valor ELSE 0 END) AS Deb10,
+           SUM(CASE WHEN Mes = 11 AND Mes <= @Mes AND Valor < 0 THEN -Valor ELSE 0 END) AS Deb11,
+           SUM(CASE WHEN Mes = 12 AND Mes <= @Mes AND Valor < 0 THEN -Valor ELSE 0 END) AS Deb12
+    FROM PlanoContas
+    LEFT JOIN (SELECT Conta_lf, Obra_lf AS Obra, CASE WHEN Acao_lf = 'D' THEN -Valor_lf ELSE Valor_lf END AS Valor,
+                      CASE WHEN YEAR(Data_lf) < @Ano THEN 0 ELSE MONTH(Data_lf) END AS Mes
+               FROM LancFiscal
+               WHERE NumMsc_lf = @NumMsc AND Ano_lf = @Ano
+                 AND Empresa_lf IN (SELECT value FROM STRING_SPLIT(@Empresas, ','))
+                 AND (@EmpresaObra = '' OR EXISTS (SELECT 1 FROM fn_ListEmpObr(@EmpresaObra, ',') WHERE Empresa = Empresa_lf AND Obra = Obra_lf))) AS Lanc
+           ON Lanc.Conta_lf = Conta_plc OR Lanc.Conta_lf LIKE Conta_plc + '.%'
+    WHERE NumMsc_plc = @NumMsc AND Ano_plc = @Ano
+    GROUP BY NumMsc_plc, Ano_plc, Conta_plc, Tipo_plc, ResCnt_plc, Obra
+);
+-- The same balances from the corporate entries (LancSocietario), as a whole and of each work (SPED).
+CREATE FUNCTION [fn_PlanoDeContasSocietarioAnual] (@NumMsc SMALLINT, @Empresas VARCHAR(MAX), @Ano SMALLINT, @Mes TINYINT, @EmpresaObra VARCHAR(MAX))
+RETURNS TABLE AS RETURN (
+    SELECT NumMsc_plc, Ano_plc, Conta_plc, Tipo_plc,
+           SUM(CASE WHEN Mes = 0 THEN Valor ELSE 0 END) AS Saldo00,
+           SUM(CASE WHEN Mes <= 1 AND Mes <= @Mes THEN Valor ELSE 0 END) AS Saldo01,
+           SUM(CASE WHEN Mes <= 2 AND Mes <= @Mes THEN Valor ELSE 0 END) AS Saldo02,
+           SUM(CASE WHEN Mes <= 3 AND Mes <= @Mes THEN Valor ELSE 0 END) AS Saldo03,
+           SUM(CASE WHEN Mes <= 4 AND Mes <= @Mes THEN Valor ELSE 0 END) AS Saldo04,
+           SUM(CASE WHEN Mes <= 5 AND Mes <= @Mes THEN Valor ELSE 0 END) AS Saldo05,
+           SUM(CASE WHEN Mes <= 6 AND Mes <= @Mes THEN Valor ELSE 0 END) AS Saldo06,
+           SUM(CASE WHEN Mes <= 7 AND Mes <= @Mes THEN Valor ELSE 0 END) AS Saldo07,
+           SUM(CASE WHEN Mes <= 8 AND Mes <= @Mes THEN Valor ELSE 0 END) AS Saldo08,
+           SUM(CASE WHEN Mes <= 9 AND Mes <= @Mes THEN Valor ELSE 0 END) AS Saldo09,
+           SUM(CASE WHEN Mes <= 10 AND Mes <= @Mes THEN Valor ELSE 0 END) AS Saldo10,
+           SUM(CASE WHEN Mes <= 11 AND Mes <= @Mes THEN Valor ELSE 0 END) AS Saldo11,
+           SUM(CASE WHEN Mes <= 12 AND Mes <= @Mes THEN Valor ELSE 0 END) AS Saldo12,
+           SUM(CASE WHEN Mes = 1 AND Mes <= @Mes AND Valor > 0 THEN Valor ELSE 0 END) AS Cred01,
+           SUM(CASE WHEN Mes = 2 AND Mes <= @Mes AND Valor > 0 THEN Valor ELSE 0 END) AS Cred02,
+           SUM(CASE WHEN Mes = 3 AND Mes <= @Mes AND Valor > 0 THEN Valor ELSE 0 END) AS Cred03,
+           SUM(CASE WHEN Mes = 4 AND Mes <= @Mes AND Valor > 0 THEN Valor ELSE 0 END) AS Cred04,
+           SUM(CASE WHEN Mes = 5 AND Mes <= @Mes AND Valor > 0 THEN Valor ELSE 0 END) AS Cred05,
+           SUM(CASE WHEN Mes = 6 AND Mes <= @Mes AND Valor > 0 THEN Valor ELSE 0 END) AS Cred06,
+           SUM(CASE WHEN Mes = 7 AND Mes <= @Mes AND Valor > 0 THEN Valor ELSE 0 END) AS Cred07,
+           SUM(CASE WHEN Mes = 8 AND Mes <= @Mes AND Valor > 0 THEN Valor ELSE 0 END) AS Cred08,
+           SUM(CASE WHEN Mes = 9 AND Mes <= @Mes AND Valor > 0 THEN Valor ELSE 0 END) AS Cred09,
+           SUM(CASE WHEN Mes = 10 AND Mes <= @Mes AND Valor > 0 THEN Valor ELSE 0 END) AS Cred10,
+           SUM(CASE WHEN Mes = 11 AND Mes <= @Mes AND Valor > 0 THEN Valor ELSE 0 END) AS Cred11,
+           SUM(CASE WHEN Mes = 12 AND Mes <= @Mes AND Valor > 0 THEN Valor ELSE 0 END) AS Cred12,
+           SUM(CASE WHEN Mes = 1 AND Mes <= @Mes AND Valor < 0 THEN -Valor ELSE 0 END) AS Deb01,
+           SUM(CASE WHEN Mes = 2 AND Mes <= @Mes AND Valor < 0 THEN -Valor ELSE 0 END) AS Deb02,
+           SUM(CASE WHEN Mes = 3 AND Mes <= @Mes AND Valor < 0 THEN -Valor ELSE 0 END) AS Deb03,
+           SUM(CASE WHEN Mes = 4 AND Mes <= @Mes AND Valor < 0 THEN -Valor ELSE 0 END) AS Deb04,
+           SUM(CASE WHEN Mes = 5 AND Mes <= @Mes AND Valor < 0 THEN -Valor ELSE 0 END) AS Deb05,
+           SUM(CASE WHEN Mes = 6 AND Mes <= @Mes AND Valor < 0 THEN -Valor ELSE 0 END) AS Deb06,
+           SUM(CASE WHEN Mes = 7 AND Mes <= @Mes AND Valor < 0 THEN -Valor ELSE 0 END) AS Deb07,
+           SUM(CASE WHEN Mes = 8 AND Mes <= @Mes AND Valor < 0 THEN -Valor ELSE 0 END) AS Deb08,
+           SUM(CASE WHEN Mes = 9 AND Mes <= @Mes AND Valor < 0 THEN -Valor ELSE 0 END) AS Deb09,
+           SUM(CASE WHEN Mes = 10 AND Mes <= @Mes AND Valor < 0 THEN -Valor ELSE 0 END) AS Deb10,
+           SUM(CASE WHEN Mes = 11 AND Mes <= @Mes AND Valor < 0 THEN -Valor ELSE 0 END) AS Deb11,
+           SUM(CASE WHEN Mes = 12 AND Mes <= @Mes AND Valor < 0 THEN -Valor ELSE 0 END) AS Deb12
+    FROM PlanoContas
+    LEFT JOIN (SELECT Conta_ls, CASE WHEN Acao_ls = 'D' THEN -ValLanc_ls ELSE ValLanc_ls END AS Valor,
+                      CASE WHEN YEAR(Data_ls) < @Ano THEN 0 ELSE MONTH(Data_ls) END AS Mes
+               FROM LancSocietario
+               WHERE NumMsc_ls = @NumMsc AND Ano_ls = @Ano
+                 AND Empresa_ls IN (SELECT value FROM STRING_SPLIT(@Empresas, ','))
+                 AND (@EmpresaObra = '' OR EXISTS (SELECT 1 FROM fn_ListEmpObr(@EmpresaObra, ',') WHERE Empresa = Empresa_ls AND Obra = Obra_ls))) AS Lanc
+           ON Lanc.Conta_ls = Conta_plc OR Lanc.Conta_ls LIKE Conta_plc + '.%'
+    WHERE NumMsc_plc = @NumMsc AND Ano_plc = @Ano
+    GROUP BY NumMsc_plc, Ano_plc, Conta_plc, Tipo_plc
+);
+CREATE FUNCTION [fn_PlanoDeContasSocietarioAnual_SPED] (@NumMsc SMALLINT, @Empresas VARCHAR(MAX), @Ano SMALLINT, @Mes TINYINT, @EmpresaObra VARCHAR(MAX))
+RETURNS TABLE AS RETURN (
+    SELECT NumMsc_plc, Ano_plc, Conta_plc, Tipo_plc, ResCnt_plc, Obra,
+           SUM(CASE WHEN Mes = 0 THEN Valor ELSE 0 END) AS Saldo00,
+           SUM(CASE WHEN Mes <= 1 AND Mes <= @Mes THEN Valor ELSE 0 END) AS Saldo01,
+           SUM(CASE WHEN Mes <= 2 AND Mes <= @Mes THEN Valor ELSE 0 END) AS Saldo02,
+           SUM(CASE WHEN Mes <= 3 AND Mes <= @Mes THEN Valor ELSE 0 END) AS Saldo03,
+           SUM(CASE WHEN Mes <= 4 AND Mes <= @Mes THEN Valor ELSE 0 END) AS Saldo04,
+           SUM(CASE WHEN Mes <= 5 AND Mes <= @Mes THEN Valor ELSE 0 END) AS Saldo05,
+           SUM(CASE WHEN Mes <= 6 AND Mes <= @Mes THEN Valor ELSE 0 END) AS Saldo06,
+           SUM(CASE WHEN Mes <= 7 AND Mes <= @Mes THEN Valor ELSE 0 END) AS Saldo07,
+           SUM(CASE WHEN Mes <= 8 AND Mes <= @Mes THEN Valor ELSE 0 END) AS Saldo08,
+           SUM(CASE WHEN Mes <= 9 AND Mes <= @Mes THEN Valor ELSE 0 END) AS Saldo09,
+           SUM(CASE WHEN Mes <= 10 AND Mes <= @Mes THEN Valor ELSE 0 END) AS Saldo10,
+           SUM(CASE WHEN Mes <= 11 AND Mes <= @Mes THEN Valor ELSE 0 END) AS Saldo11,
+           SUM(CASE WHEN Mes <= 12 AND Mes <= @Mes THEN Valor ELSE 0 END) AS Saldo12,
+           SUM(CASE WHEN Mes = 1 AND Mes <= @Mes AND Valor > 0 THEN Valor ELSE 0 END) AS Cred01,
+           SUM(CASE WHEN Mes = 2 AND Mes <= @Mes AND Valor > 0 THEN Valor ELSE 0 END) AS Cred02,
+           SUM(CASE WHEN Mes = 3 AND Mes <= @Mes AND Valor > 0 THEN Valor ELSE 0 END) AS Cred03,
+           SUM(CASE WHEN Mes = 4 AND Mes <= @Mes AND Valor > 0 THEN Valor ELSE 0 END) AS Cred04,
+           SUM(CASE WHEN Mes = 5 AND Mes <= @Mes AND Valor > 0 THEN Valor ELSE 0 END) AS Cred05,
+           SUM(CASE WHEN Mes = 6 AND Mes <= @Mes AND Valor > 0 THEN Valor ELSE 0 END) AS Cred06,
+           SUM(CASE WHEN Mes = 7 AND Mes <= @Mes AND Valor > 0 THEN Valor ELSE 0 END) AS Cred07,
+           SUM(CASE WHEN Mes = 8 AND Mes <= @Mes AND Valor > 0 THEN Valor ELSE 0 END) AS Cred08,
+           SUM(CASE WHEN Mes = 9 AND Mes <= @Mes AND Valor > 0 THEN Valor ELSE 0 END) AS Cred09,
+           SUM(CASE WHEN Mes = 10 AND Mes <= @Mes AND Valor > 0 THEN Valor ELSE 0 END) AS Cred10,
+           SUM(CASE WHEN Mes = 11 AND Mes <= @Mes AND Valor > 0 THEN Valor ELSE 0 END) AS Cred11,
+           SUM(CASE WHEN Mes = 12 AND Mes <= @Mes AND Valor > 0 THEN Valor ELSE 0 END) AS Cred12,
+           SUM(CASE WHEN Mes = 1 AND Mes <= @Mes AND Valor < 0 THEN -Valor ELSE 0 END) AS Deb01,
+           SUM(CASE WHEN Mes = 2 AND Mes <= @Mes AND Valor < 0 THEN -Valor ELSE 0 END) AS Deb02,
+           SUM(CASE WHEN Mes = 3 AND Mes <= @Mes AND Valor < 0 THEN -Valor ELSE 0 END) AS Deb03,
+           SUM(CASE WHEN Mes = 4 AND Mes <= @Mes AND Valor < 0 THEN -Valor ELSE 0 END) AS Deb04,
+           SUM(CASE WHEN Mes = 5 AND Mes <= @Mes AND Valor < 0 THEN -Valor ELSE 0 END) AS Deb05,
+           SUM(CASE WHEN Mes = 6 AND Mes <= @Mes AND Valor < 0 THEN -Valor ELSE 0 END) AS Deb06,
+           SUM(CASE WHEN Mes = 7 AND Mes <= @Mes AND Valor < 0 THEN -Valor ELSE 0 END) AS Deb07,
+           SUM(CASE WHEN Mes = 8 AND Mes <= @Mes AND Valor < 0 THEN -Valor ELSE 0 END) AS Deb08,
+           SUM(CASE WHEN Mes = 9 AND Mes <= @Mes AND Valor < 0 THEN -Valor ELSE 0 END) AS Deb09,
+           SUM(CASE WHEN Mes = 10 AND Mes <= @Mes AND Valor < 0 THEN -Valor ELSE 0 END) AS Deb10,
+           SUM(CASE WHEN Mes = 11 AND Mes <= @Mes AND Valor < 0 THEN -Valor ELSE 0 END) AS Deb11,
+           SUM(CASE WHEN Mes = 12 AND Mes <= @Mes AND Valor < 0 THEN -Valor ELSE 0 END) AS Deb12
+    FROM PlanoContas
+    LEFT JOIN (SELECT Conta_ls, Obra_ls AS Obra, CASE WHEN Acao_ls = 'D' THEN -ValLanc_ls ELSE ValLanc_ls END AS Valor,
+                      CASE WHEN YEAR(Data_ls) < @Ano THEN 0 ELSE MONTH(Data_ls) END AS Mes
+               FROM LancSocietario
+               WHERE NumMsc_ls = @NumMsc AND Ano_ls = @Ano
+                 AND Empresa_ls IN (SELECT value FROM STRING_SPLIT(@Empresas, ','))
+                 AND (@EmpresaObra = '' OR EXISTS (SELECT 1 FROM fn_ListEmpObr(@EmpresaObra, ',') WHERE Empresa = Empresa_ls AND Obra = Obra_ls))) AS Lanc
+           ON Lanc.Conta_ls = Conta_plc OR Lanc.Conta_ls LIKE Conta_plc + '.%'
+    WHERE NumMsc_plc = @NumMsc AND Ano_plc = @Ano
+    GROUP BY NumMsc_plc, Ano_plc, Conta_plc, Tipo_plc, ResCnt_plc, Obra
+);
+-- The departments of each material/service contract (a user of a linked department stays active).
+CREATE TABLE [ContratosDepartamentos] (
+    [Empresa_contdep] SMALLINT,
+    [CodCont_contdep] INT,
+    [CodDep_contdep] VARCHAR(5),
+    PRIMARY KEY ([Empresa_contdep], [CodCont_contdep], [CodDep_contdep])
+);
+-- The price history of the purchased inputs: each item of a payment process (open or paid), with the process'
+-- company, work, supplier and date, the supplier's UF (main address), and the purchase order and quotation it came from.
+CREATE VIEW [vwHistoricoItensDeCompra] AS
+SELECT vwDadosProc.Empresa_dproc AS Codigo_Emp, vwDadosProc.Obra_dproc AS Obra_Simc, vwDadosProc.CodForn_dproc AS CodForn_Simc,
+       vwDadosProc.DataProc_dproc AS Data_item, Itens_Proc.CodInsProc_Item, Itens_Proc.QtdeProc_Item AS QtdeSimu_Simc,
+       Itens_Proc.ValUnitProc_Item AS Preco_Simc, PesEndereco.UF_pend AS UF_Forn, oc.NumAc_Ocp, Cotacao.Data_cot
+FROM Itens_Proc
+INNER JOIN vwDadosProc ON vwDadosProc.Empresa_dproc = Itens_Proc.Empresa_item AND vwDadosProc.Obra_dproc = Itens_Proc.ObraProc_Item
+                      AND vwDadosProc.NumProc_dproc = Itens_Proc.NumProc_Item
+LEFT JOIN OrdemCompra AS oc ON oc.Empresa_Ocp = vwDadosProc.Empresa_dproc AND oc.Obra_Ocp = vwDadosProc.Obra_dproc AND oc.NumeroOC_Ocp = vwDadosProc.NumOc_dproc
+LEFT JOIN PesEndereco ON PesEndereco.CodPes_pend = vwDadosProc.CodForn_dproc AND PesEndereco.Tipo_pend = 0
+LEFT JOIN Cotacao ON Cotacao.Empresa_cot = vwDadosProc.Empresa_dproc AND Cotacao.Num_cot = oc.NumCot_Ocp;
+-- The keys of a list of 'empresa-obra/numero' items separated by @Separador ('1-OB01/20,1-OB01/21').
+CREATE FUNCTION [fn_ListEmpObrNum] (@Lista VARCHAR(MAX), @Separador VARCHAR(1))
+RETURNS TABLE AS RETURN (
+    SELECT CAST(LEFT(value, CHARINDEX('-', value) - 1) AS INT) AS Empresa,
+           SUBSTRING(value, CHARINDEX('-', value) + 1, CHARINDEX('/', value) - CHARINDEX('-', value) - 1) AS Obra,
+           CAST(SUBSTRING(value, CHARINDEX('/', value) + 1, LEN(value)) AS INT) AS Numero
+    FROM STRING_SPLIT(@Lista, @Separador)
+    WHERE CHARINDEX('-', value) > 0 AND CHARINDEX('/', value) > CHARINDEX('-', value)
+);
+-- The approvals of a budget (UsrDel_OrcAp set: the approval was deleted).
+CREATE TABLE [OrcamentoAprov] (
+    [Empresa_OrcAp] SMALLINT,
+    [Obra_OrcAp] VARCHAR(5),
+    [CodOrc_OrcAp] INT,
+    [UsrDel_OrcAp] VARCHAR(8)
+);
+-- The blocks (ObraBlocoEtapa) of each unit mirror of a product.
+CREATE TABLE [UnidadeEspelhoBloco] (
+    [Empresa_ueo] SMALLINT,
+    [NumProd_ueo] INT,
+    [NumUne_ueo] INT,
+    [ObraObe_ueo] VARCHAR(5),
+    [NumObe_ueo] INT,
+    PRIMARY KEY ([Empresa_ueo], [NumProd_ueo], [NumUne_ueo], [ObraObe_ueo], [NumObe_ueo])
+);
+-- The sales contracts' management works, the quantity of each product per management work, the quantity of each
+-- product in each follow-up, the measured quantity of each product and follow-up in each measurement, the sales a
+-- measurement was billed in, and the taxes of a contract and of each measurement.
+CREATE TABLE [ObraContratoVenda] (
+    [Empresa_obc] SMALLINT,
+    [Obra_obc] VARCHAR(5),
+    [NumContrato_obc] INT,
+    [ObraGerencial_obc] VARCHAR(5),
+    PRIMARY KEY ([Empresa_obc], [Obra_obc], [NumContrato_obc], [ObraGerencial_obc])
+);
+CREATE TABLE [ProdutoContratoObra] (
+    [Empresa_pco] SMALLINT,
+    [Obra_pco] VARCHAR(5),
+    [NumContrato_pco] INT,
+    [NumProd_pco] INT,
+    [ObraGerencial_pco] VARCHAR(5),
+    [Qtde_pco] NUMERIC(18,6),
+    PRIMARY KEY ([Empresa_pco], [Obra_pco], [NumContrato_pco], [NumProd_pco], [ObraGerencial_pco])
+);
+CREATE TABLE [AcompProdContrato] (
+    [Empresa_apc] SMALLINT,
+    [Obra_apc] VARCHAR(5),
+    [NumContrato_apc] INT,
+    [NumProd_apc] INT,
+    [NumAcomp_apc] INT,
+    [UsrMedicao_apc] VARCHAR(8),
+    [QtdeAcomp_apc] NUMERIC(18,6),
+    [Anexos_apc] TINYINT,
+    PRIMARY KEY ([Empresa_apc], [Obra_apc], [NumContrato_apc], [NumProd_apc], [NumAcomp_apc])
+);
+CREATE TABLE [AcompProdMedicao] (
+    [NumCvmf_apm] INT,
+    [Empresa_apm] SMALLINT,
+    [Obra_apm] VARCHAR(5),
+    [NumContrato_apm] INT,
+    [NumCvm_apm] INT,
+    [NumProd_apm] INT,
+    [NumAcomp_apm] INT,
+    [QtdeMedida_apm] NUMERIC(18,6),
+    [ValUnidVenda_apm] NUMERIC(18,6),
+    PRIMARY KEY ([Empresa_apm], [Obra_apm], [NumContrato_apm], [NumCvm_apm], [NumCvmf_apm], [NumProd_apm], [NumAcomp_apm])
+);
+CREATE TABLE [ContratoVendaMedicaoFaturado] (
+    [Num_cvmf] INT,
+    [Empresa_cvmf] SMALLINT,
+    [Obra_cvmf] VARCHAR(5),
+    [NumContrato_cvmf] INT,
+    [NumCvm_cvmf] INT,
+    [NumVenda_cvmf] INT,
+    [ObraVenda_cvmf] VARCHAR(5),
+    PRIMARY KEY ([Empresa_cvmf], [Obra_cvmf], [NumContrato_cvmf], [NumCvm_cvmf], [Num_cvmf])
+);
+CREATE TABLE [ContratoVendaImposto] (
+    [Empresa_cvi] SMALLINT,
+    [Obra_cvi] VARCHAR(5),
+    [NumContrato_cvi] INT,
+    [CodDescCon_cvi] VARCHAR(5),
+    [CAP_cvi] VARCHAR(30),
+    [PorcImposto_cvi] NUMERIC(18,6),
+    PRIMARY KEY ([Empresa_cvi], [Obra_cvi], [NumContrato_cvi], [CodDescCon_cvi])
+);
+CREATE TABLE [ContratoVendaMedicaoImposto] (
+    [Empresa_cvmi] SMALLINT,
+    [Obra_cvmi] VARCHAR(5),
+    [NumContrato_cvmi] INT,
+    [NumCvm_cvmi] INT,
+    [CodDescCon_cvmi] VARCHAR(5),
+    [CAP_cvmi] VARCHAR(30),
+    [ValBase_cvmi] NUMERIC(18,6),
+    [PorcImposto_cvmi] NUMERIC(18,6),
+    [ValImposto_cvmi] NUMERIC(18,6),
+    PRIMARY KEY ([Empresa_cvmi], [Obra_cvmi], [NumContrato_cvmi], [NumCvm_cvmi], [CodDescCon_cvmi])
+);
+-- The items of a list separated by @Separador.
+CREATE FUNCTION [fn_SplitForTable] (@Lista VARCHAR(MAX), @Separador VARCHAR(1))
+RETURNS TABLE AS RETURN (
+    SELECT value AS item FROM STRING_SPLIT(@Lista, @Separador)
+);
+-- The dates of a list of 'MM/dd/yyyy' dates separated by commas.
+CREATE FUNCTION [fn_ListData] (@Lista VARCHAR(MAX))
+RETURNS TABLE AS RETURN (
+    SELECT CONVERT(DATETIME, LTRIM(value), 101) AS Data FROM STRING_SPLIT(@Lista, ',')
+);
+-- The accounts of the plan that each entry account of a mask and year rolls up into (itself and those above it).
+CREATE TABLE [ContaContabilHierarquia] (
+    [Mascara_cch] SMALLINT,
+    [Ano_cch] SMALLINT,
+    [ContaLancamento_cch] VARCHAR(25),
+    [ContaPlanoContas_cch] VARCHAR(25),
+    PRIMARY KEY ([Mascara_cch], [Ano_cch], [ContaLancamento_cch], [ContaPlanoContas_cch])
+);
+-- The companies and works (Tipo) of a SPED PIS/COFINS setting (ConfigSPEDPisCofins.Num_cspc).
+CREATE TABLE [SPEDPisCofinsGrupo] (
+    [NumCspc_spcg] INT,
+    [Num_cpcg] INT,
+    [Empresa_spcg] SMALLINT,
+    [Obra_spcg] VARCHAR(5),
+    [Tipo_spcg] TINYINT
+);
+-- The tables that only the data layer's entities (Table attribute, properties, Key/ExplicitKey) declare.
+CREATE TABLE [ArquivoVinculadoDefinicao] (
+    [Num_avd] INT IDENTITY(1,1),
+    [ConstGeral_avd] VARCHAR(MAX),
+    [Consulta_avd] VARCHAR(MAX),
+    [RemoverEspacoPasta_avd] BIT,
+    [RemoverEspacoArquivo_avd] BIT,
+    [SeparadorArquivo_adv] CHAR(1),
+    [ColunasBd_avd] VARCHAR(MAX),
+    PRIMARY KEY ([Num_avd])
+);
+CREATE TABLE [ConfigGeracaoReajusteAutomaticoProc] (
+    [Num_cgrap] INT IDENTITY(1,1),
+    [Descricao_cgrap] VARCHAR(MAX),
+    [Cap_cgrap] VARCHAR(MAX),
+    [HistContabil_cgrap] VARCHAR(MAX),
+    [DataCad_cgrap] DATETIME,
+    [UsrCad_cgrap] VARCHAR(MAX),
+    [PeriodoCorrecao_cgrap] INT,
+    PRIMARY KEY ([Num_cgrap])
+);
+CREATE TABLE [ConfigGeracaoReajusteAutomaticoProcObras] (
+    [Num_cgrapo] INT IDENTITY(1,1),
+    [NumCgrap_cgrapo] INT,
+    [Empresa_cgrapo] SMALLINT,
+    [Obra_cgrapo] VARCHAR(MAX),
+    [DataCad_cgrapo] DATETIME,
+    [UsrCad_cgrapo] VARCHAR(MAX),
+    PRIMARY KEY ([Num_cgrapo])
+);
+CREATE TABLE [CurvaObraPercentual] (
+    [Id_cop] INT IDENTITY(1,1),
+    [Empresa_cop] INT,
+    [Obra_cop] VARCHAR(MAX),
+    [Mes_cop] DATETIME,
+    [Percent_cop] NUMERIC(18,6),
+    [DataCad_cop] DATETIME,
+    [UsrCad_cop] VARCHAR(MAX),
+    PRIMARY KEY ([Id_cop])
+);
+CREATE TABLE [CurvaObraPercentualHist] (
+    [Id_coph] INT IDENTITY(1,1),
+    [IdCop_coph] INT,
+    [Empresa_coph] INT,
+    [Obra_coph] VARCHAR(MAX),
+    [Mes_coph] DATETIME,
+    [Percent_coph] NUMERIC(18,6),
+    [DataCad_coph] DATETIME,
+    [UsrCad_coph] VARCHAR(MAX),
+    PRIMARY KEY ([Id_coph])
+);
+CREATE TABLE [DadosEconomizador] (
+    [Num_de] BIGINT IDENTITY(1,1),
+    [UsuarioAcao_de] VARCHAR(MAX),
+    [DataAcao_de] DATETIME,
+    [JsonEnvio_de] VARCHAR(MAX),
+    PRIMARY KEY ([Num_de])
+);
+CREATE TABLE [DepartamentoOperacoesBancarias] (
+    [Id_dob] INT,
+    [CodISPB_dob] VARCHAR(MAX),
+    [NomeReduzido_dob] VARCHAR(MAX),
+    [NumeroCodigo_dob] VARCHAR(MAX),
+    [ParticipaCompe_dob] VARCHAR(MAX),
+    [AcessoPrincipal_dob] VARCHAR(MAX),
+    [NomeExtenso_dob] VARCHAR(MAX),
+    [DataIniOperacao_dob] DATETIME
+);
+CREATE TABLE [EmpresaCertificado] (
+    [Num_ec] BIGINT IDENTITY(1,1),
+    [Empresa_ec] INT,
+    [CertificadoBase64_ec] VARCHAR(MAX)
+);
+CREATE TABLE [EnviosIntegracoes] (
+    [Num_ei] BIGINT,
+    [UsuarioAcao_ei] VARCHAR(MAX),
+    [DataAcao_ei] DATETIME,
+    [DadosEnvio_ei] VARCHAR(MAX),
+    [OrigemEnvio_ei] VARCHAR(MAX),
+    [DestinoEnvio_ei] VARCHAR(MAX)
+);
+CREATE TABLE [IntegracaoEmpresaBanco] (
+    [Num_ieb] INT IDENTITY(1,1),
+    [Empresa_ieb] INT,
+    [Banco_ieb] INT,
+    [UsrCad_ieb] VARCHAR(MAX),
+    [DataCad_ieb] DATETIME,
+    [DataAtualizacao_ieb] DATETIME,
+    PRIMARY KEY ([Num_ieb])
+);
+CREATE TABLE [IntegracaoEmpresaBancoConfig] (
+    [Num_iebc] BIGINT IDENTITY(1,1),
+    [NumIeb_iebc] BIGINT,
+    [Configuracao_iebc] VARCHAR(MAX),
+    [Valor_iebc] VARCHAR(MAX),
+    PRIMARY KEY ([Num_iebc])
+);
+CREATE TABLE [IntegracaoOpcoesAvancadas] (
+    [Num_ioa] BIGINT IDENTITY(1,1),
+    [NomeConfig_ioa] VARCHAR(MAX),
+    [ValorConfig_ioa] VARCHAR(MAX),
+    [Servico_ioa] VARCHAR(MAX),
+    [Processo_ioa] TINYINT,
+    PRIMARY KEY ([Num_ioa])
+);
+CREATE TABLE [LogEntradaRabbitMQ] (
+    [Num_logentmq] INT IDENTITY(1,1),
+    [NumRabbitMQ_logentmq] INT,
+    [Data_logentmq] DATETIME,
+    [Fila_logentmq] VARCHAR(MAX),
+    [Status_logentmq] TINYINT,
+    [Mensagem_logentmq] VARCHAR(MAX),
+    PRIMARY KEY ([Num_logentmq])
+);
+CREATE TABLE [LogSaidaRabbitMQ] (
+    [Num_logsaimq] INT IDENTITY(1,1),
+    [NumRabbitMQ_logsaimq] INT,
+    [NumSvcProcess_logsaimq] INT,
+    [Data_logsaimq] DATETIME,
+    [Fila_logsaimq] VARCHAR(MAX),
+    [Status_logsaimq] TINYINT,
+    [Mensagem_logsaimq] VARCHAR(MAX),
+    PRIMARY KEY ([Num_logsaimq])
+);
+CREATE TABLE [MapaConfigEmpreendimentoParcelas] (
+    [NumConfigEmpreendimento_mcep] BIGINT,
+    [TipoPar_mcep] VARCHAR(MAX),
+    PRIMARY KEY ([NumConfigEmpreendimento_mcep], [TipoPar_mcep])
+);
+CREATE TABLE [ParcelaRiscoSacado] (
+    [Id_prs] INT IDENTITY(1,1),
+    [Empresa_prs] SMALLINT,
+    [Obra_prs] VARCHAR(MAX),
+    [NumProc_prs] INT,
+    [NumParc_prs] SMALLINT,
+    [IdCrs_prs] INT,
+    [CodPesOperacao_prs] INT,
+    [UsrCad_prs] VARCHAR(MAX),
+    [DataCad_prs] VARCHAR(MAX),
+    [StatusEnvio_prs] TINYINT,
+    [DtProrrogacao_prs] DATETIME,
+    [DtAlongada_prs] DATETIME,
+    [TipoChqProc_prs] VARCHAR(MAX),
+    [TipopagParcProc_prs] VARCHAR(MAX),
+    [StatusBoletoProc_prs] TINYINT,
+    [TipoChqProcNovo_prs] VARCHAR(MAX),
+    [TrackingId_prs] VARCHAR(MAX),
+    PRIMARY KEY ([Id_prs])
+);
+CREATE TABLE [RabbitMQUAU] (
+    [Num_rmq] INT IDENTITY(1,1),
+    [Host_rmq] VARCHAR(MAX),
+    [Porta_rmq] INT,
+    [User_rmq] VARCHAR(MAX),
+    [Senha_rmq] VARCHAR(MAX),
+    [DataCriacao_rmq] DATETIME,
+    [UsuarioCriacao_rmq] VARCHAR(MAX),
+    [DataAlteracao_rmq] DATETIME,
+    [UsuarioAlteracao_rmq] VARCHAR(MAX),
+    PRIMARY KEY ([Num_rmq])
+);
+CREATE TABLE [RedutorSocial] (
+    [Num_rs] INT IDENTITY(1,1),
+    [DataInicio_rs] DATETIME,
+    [ValorImovelNovo_rs] NUMERIC(18,6),
+    [ValorLoteResidencial_rs] NUMERIC(18,6),
+    [ValorAluguel_rs] NUMERIC(18,6),
+    [UsrCad_rs] VARCHAR(MAX),
+    [DataCad_rs] DATETIME,
+    PRIMARY KEY ([Num_rs])
+);
+CREATE TABLE [RegistroRecebiveisLog] (
+    [Num_rrl] BIGINT IDENTITY(1,1),
+    [RefExtEmpreendimento_rrl] VARCHAR(MAX),
+    [Categoria_rrl] TINYINT,
+    [Tipo_rrl] TINYINT,
+    [Status_rrl] TINYINT,
+    [DataGeracao_rrl] DATETIME,
+    [UsrGeracao_rrl] VARCHAR(MAX),
+    [DataTransmissao_rrl] DATETIME,
+    [UsrTransmissao_rrl] VARCHAR(MAX),
+    [MotivoFalha_rrl] VARCHAR(MAX),
+    [PayloadBody_rrl] VARCHAR(MAX),
+    [PayloadResponse_rrl] VARCHAR(MAX),
+    [IdentificadorEvento_rrl] INT,
+    PRIMARY KEY ([Num_rrl])
+);
+CREATE TABLE [TabCBS] (
+    [Num_tcbs] INT IDENTITY(1,1),
+    [DataInicio_tcbs] DATETIME,
+    [Aliquota_tcbs] NUMERIC(18,6),
+    [DataCad_tcbs] DATETIME,
+    [UsrCad_tcbs] VARCHAR(MAX),
+    PRIMARY KEY ([Num_tcbs])
+);
+CREATE TABLE [TabIBSEstadual] (
+    [Num_tibse] INT IDENTITY(1,1),
+    [DataInicio_tibse] DATETIME,
+    [Aliquota_tibse] NUMERIC(18,6),
+    [CodNacaoUF_tibse] VARCHAR(MAX),
+    [DescUF_tibse] VARCHAR(MAX),
+    [DataCad_tibse] DATETIME,
+    [UsrCad_tibse] VARCHAR(MAX),
+    PRIMARY KEY ([Num_tibse])
+);
+CREATE TABLE [TabIBSMunicipal] (
+    [Num_tibsm] INT IDENTITY(1,1),
+    [DataInicio_tibsm] DATETIME,
+    [Aliquota_tibsm] NUMERIC(18,6),
+    [NumCid_tibsm] INT,
+    [DataCad_tibsm] DATETIME,
+    [UsrCad_tibsm] VARCHAR(MAX),
+    PRIMARY KEY ([Num_tibsm])
+);
+CREATE TABLE [VendaCarteiraImportExcel] (
+    [Empresa_vcie] INT,
+    [Obra_vcie] VARCHAR(MAX),
+    [NumVend_vcie] INT,
+    [NumParc_vcie] INT,
+    [NumParcGer_vcie] INT,
+    [Tipo_vcie] VARCHAR(MAX)
+);
+CREATE TABLE [CategPessoas] (
+    [Codigo_cger] VARCHAR(MAX),
+    [Desc_cger] VARCHAR(MAX)
 );

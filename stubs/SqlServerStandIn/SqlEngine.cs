@@ -63,6 +63,10 @@ namespace SqlServerStandIn
                 + "TSQL_COLUMNTYPE(p.type, 'DATA_TYPE') AS DATA_TYPE, TSQL_COLUMNTYPE(p.type, 'CHARACTER_MAXIMUM_LENGTH') AS CHARACTER_MAXIMUM_LENGTH, "
                 + "TSQL_COLUMNTYPE(p.type, 'NUMERIC_PRECISION') AS NUMERIC_PRECISION, TSQL_COLUMNTYPE(p.type, 'NUMERIC_SCALE') AS NUMERIC_SCALE "
                 + "FROM main.sqlite_master AS m JOIN pragma_table_info(m.name) AS p WHERE m.type IN ('table', 'view') AND m.name NOT LIKE 'sqlite!_%' ESCAPE '!'");
+            // INFORMATION_SCHEMA.TABLES: the database's tables and views, and the session's temporary tables (tempdb's).
+            Run("CREATE TEMP VIEW IF NOT EXISTS \"INFORMATION_SCHEMA.TABLES\" AS SELECT '" + System.IO.Path.GetFileNameWithoutExtension(_db.DataSource).Replace("'", "''") + "' AS TABLE_CATALOG, 'dbo' AS TABLE_SCHEMA, name AS TABLE_NAME, "
+                + "CASE type WHEN 'view' THEN 'VIEW' ELSE 'BASE TABLE' END AS TABLE_TYPE FROM main.sqlite_master WHERE type IN ('table', 'view') AND name NOT LIKE 'sqlite!_%' ESCAPE '!' "
+                + "UNION ALL SELECT 'tempdb', 'dbo', name, 'BASE TABLE' FROM temp.sqlite_master WHERE type = 'table'");
         }
 
         public void Dispose() { _db.Dispose(); }
@@ -310,10 +314,17 @@ namespace SqlServerStandIn
                         return;
                     }
                     var columns = new List<Column>();
+                    ExpressionTypes types = null;
                     for (int i = 0; i < reader.FieldCount; i++)
                     {
                         int index = i;
                         string decl = rows.Count == 0 ? SafeDeclared(reader, i) : declared[i];
+                        // A computed column with no value to look at is typed as SQL Server types its expression.
+                        if ((decl == null || decl == "BLOB") && (first.Is("SELECT") || first.Is("WITH")) && rows.All(r => r[index] is DBNull))
+                        {
+                            if (types == null) types = new ExpressionTypes(q => Probe(q, vars), name => { object v; return vars.TryGetValue(name, out v) ? v : null; }, ViewSql);
+                            try { decl = types.Column(s, i, reader.GetName(i)) ?? decl; } catch (Exception) { }
+                        }
                         if (identityColumns.Contains(i)) decl = "NUMERIC(38,0)";
                         else if (decl == "DECIMAL" || decl == "NUMERIC" || decl == "DECIMAL_REAL" || decl == "NUMERIC_REAL") decl = FullDeclared(reader, i) ?? decl;
                         else if (decl == "TEXT" && SqlValues.LooksLikeDates(rows.Select(r => r[index])) && FullDeclared(reader, i) == null) decl = null;
@@ -366,6 +377,26 @@ namespace SqlServerStandIn
                 }
             }
             catch (Exception) { return null; }
+        }
+
+        /// <summary>The CREATE VIEW text of a view of the database or of the session, or null.</summary>
+        private string ViewSql(string name)
+        {
+            using (var cmd = _db.CreateCommand())
+            {
+                cmd.CommandText = "SELECT sql FROM main.sqlite_master WHERE type = 'view' AND name = @n COLLATE NOCASE "
+                    + "UNION ALL SELECT sql FROM temp.sqlite_master WHERE type = 'view' AND name = @n COLLATE NOCASE";
+                cmd.Parameters.AddWithValue("@n", name);
+                return cmd.ExecuteScalar() as string;
+            }
+        }
+
+        /// <summary>The declared type of the first column of a query, run for no rows.</summary>
+        private string Probe(List<SqlToken> query, Dictionary<string, object> vars)
+        {
+            using (var cmd = Command(query, vars))
+            using (var reader = cmd.ExecuteReader())
+                return FullDeclared(reader, 0) ?? SafeDeclared(reader, 0);
         }
 
         private static string SafeDeclared(SqliteDataReader reader, int i)

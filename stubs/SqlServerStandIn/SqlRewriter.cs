@@ -724,6 +724,7 @@ namespace SqlServerStandIn
                     if (t[j].Kind == TokenKind.String) text = true;
                     if (t[j].Kind == TokenKind.Variable && variable != null && variable(t[j].Text) is string) text = true;
                     if (t[j].Is("TSQL_CONVERT") && j + 2 <= to && t[j + 2].Kind == TokenKind.String && t[j + 2].Text.Contains("CHAR")) text = true;
+                    if ((t[j].Is("SPACE") || t[j].Is("REPLICATE")) && j < to && t[j + 1].IsSymbol("(")) text = true;
                 }
                 if (!text) continue;
                 depth = 0;

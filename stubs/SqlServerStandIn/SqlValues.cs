@@ -1,5 +1,5 @@
 // Stands in for Microsoft SQL Server's data types: how SQLite's values go out as TDS columns, and the
-// T-SQL functions SQLite lacks (CONVERT/CAST, LEFT, RIGHT, LEN, YEAR, MONTH, DAY, DATEADD, DATEDIFF, GETDATE, ...).
+// T-SQL functions SQLite lacks (CONVERT/CAST, LEFT, RIGHT, LEN, YEAR, MONTH, DAY, DATEADD, DATEDIFF, GETDATE, SPACE, REPLICATE, ...).
 using System;
 using System.Collections.Generic;
 using System.Globalization;
@@ -150,6 +150,8 @@ namespace SqlServerStandIn
             c.CreateFunction("TSQL_CONVERT", (string type, object v, object style) => ConvertTo(type, v, style));
             c.CreateFunction("STUFF", (object s, long start, long n, object with) => Stuff(s, start, n, with));
             c.CreateFunction("TSQL_XMLTEXT", (object v) => v == null || v is DBNull ? null : ToText(v).Replace("&", "&amp;").Replace("<", "&lt;").Replace(">", "&gt;").Replace("\r", "&#x0D;"));
+            c.CreateFunction("SPACE", (object n) => n == null || n is DBNull || Convert.ToInt64(n) < 0 ? null : new string(' ', (int)Math.Min(Convert.ToInt64(n), 8000)));
+            c.CreateFunction("REPLICATE", (object s, object n) => s == null || s is DBNull || n == null || n is DBNull || Convert.ToInt64(n) < 0 ? null : string.Concat(Enumerable.Repeat(ToText(s), (int)Math.Min(Convert.ToInt64(n), 8000))));
             c.CreateFunction("TSQL_COLUMNTYPE", (string declared, string part) => ColumnType(declared, part));
         }
 

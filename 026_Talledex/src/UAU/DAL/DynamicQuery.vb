@@ -391,11 +391,13 @@ Namespace UAU.DAL
 
         ''' <summary>
         ''' A bare column name is bracketed, and qualified by its table when the query has joins;
-        ''' anything else (qualified names, expressions, *) is left as written. A column given with
+        ''' a name written "Table].[Column" gets its outer brackets; anything else (qualified names,
+        ''' expressions, *) is left as written. A column given with
         ''' no table other than the entity's, and not among the columns the entity's update command
         ''' names, is a joined table's: it is left for the server to find.
         ''' </summary>
         Protected Overridable Function QualifyColumn(ByVal column As String, ByVal tableAlias As String) As String
+            If column IsNot Nothing AndAlso column.Contains("].[") AndAlso Not column.StartsWith("[") Then Return "[" & column & "]"
             If Not IsPlainName(column) OrElse IsNumeric(column) Then Return column
             If HasJoins Then
                 If String.IsNullOrEmpty(tableAlias) Then tableAlias = _entity.QuerySource
@@ -462,6 +464,8 @@ Namespace UAU.DAL
                 Else
                     Dim wp As WhereParameter = CType(item, WhereParameter)
                     If Not wp.IsDirty OrElse wp.Operator = WhereParameter.Operand.NoFilter Then Continue For
+                    ' A comparison never given a value (a tear-off given only its operator) is left out, as a join condition is.
+                    If wp.UseParameter AndAlso wp.Value Is Nothing AndAlso Array.IndexOf({">", ">=", "<", "<=", "LIKE", "NOT LIKE"}, OperatorText(wp.Operator)) >= 0 Then Continue For
                     If needConj Then
                         Dim conj As String = If(wp.Conjuction = WhereParameter.Conj.UseDefault, If(nextConj, defaultConj), ConjText(wp.Conjuction, defaultConj))
                         sql.Append(" ").Append(conj).Append(" ")
