@@ -5438,6 +5438,7 @@ CREATE TABLE [Envelopes] (
     [UsrAlt_env] VARCHAR(8),
     [DataAlt_env] DATETIME,
     [Status_env] TINYINT,
+    [TipoProcessoVinc_env] INT,
     PRIMARY KEY ([Num_env])
 );
 CREATE TABLE [EnvelopesAssinaturas] (
@@ -21456,4 +21457,101 @@ CREATE TABLE [VendaCarteiraImportExcel] (
 CREATE TABLE [CategPessoas] (
     [Codigo_cger] VARCHAR(MAX),
     [Desc_cger] VARCHAR(MAX)
+);
+-- The general fields of each company (the filters the general routines offer).
+CREATE TABLE [CampoGeral] (
+    [Empresa_cpg] SMALLINT,
+    [Campo_cpg] VARCHAR(15),
+    [Desc_cpg] VARCHAR(50),
+    PRIMARY KEY ([Empresa_cpg], [Campo_cpg])
+);
+-- The process each signature envelope is linked to: a sale (with its history entry for a rights assignment,
+-- cancellation or renegotiation), a person, a payment process.
+CREATE TABLE [EnvelopeProcessoVincVenda] (
+    [NumEnv_epvv] INT,
+    [Empresa_epvv] SMALLINT,
+    [Obra_epvv] VARCHAR(5),
+    [Venda_epvv] INT,
+    [NumVendHist_epvv] INT
+);
+CREATE TABLE [EnvelopeProcessoVincPessoa] (
+    [NumEnv_envp] INT,
+    [CodPes_envp] INT
+);
+CREATE TABLE [EnvelopeProcessoVincPgto] (
+    [NumEnv_epvp] INT,
+    [Empresa_epvp] SMALLINT,
+    [Obra_epvp] VARCHAR(5),
+    [Processo_epvp] INT
+);
+-- The bank accounts of a list of 'empresa|banco|conta' items separated by @Separador ('1|341|1234-5,2|1|99').
+CREATE FUNCTION [fn_ListEmpBancoConta] (@Lista VARCHAR(MAX), @Separador VARCHAR(1))
+RETURNS TABLE AS RETURN (
+    SELECT CAST(LEFT(value, p1 - 1) AS INT) AS Empresa,
+           CAST(SUBSTRING(value, p1 + 1, p2 - p1 - 1) AS INT) AS Banco,
+           SUBSTRING(value, p2 + 1, LEN(value)) AS Conta
+    FROM (SELECT value, p1, CHARINDEX('|', value, p1 + 1) AS p2
+          FROM (SELECT value, CHARINDEX('|', value) AS p1 FROM STRING_SPLIT(@Lista, @Separador)) AS Itens) AS Itens
+    WHERE p1 > 0 AND p2 > p1
+);
+-- The keys of a list of approvals, 'empresa|chave1|chave2' items separated by @Separador (a simulation:
+-- company, quotation and simulation; a target price: company, quotation and target price).
+CREATE FUNCTION [fn_ListChaveAprovacao] (@Lista VARCHAR(MAX), @Separador VARCHAR(1))
+RETURNS TABLE AS RETURN (
+    SELECT CAST(LEFT(value, p1 - 1) AS INT) AS Empresa,
+           CAST(SUBSTRING(value, p1 + 1, p2 - p1 - 1) AS INT) AS CodChave1,
+           CAST(SUBSTRING(value, p2 + 1, LEN(value)) AS INT) AS CodChave2
+    FROM (SELECT value, p1, CHARINDEX('|', value, p1 + 1) AS p2
+          FROM (SELECT value, CHARINDEX('|', value) AS p1 FROM STRING_SPLIT(@Lista, @Separador)) AS Itens) AS Itens
+    WHERE p1 > 0 AND p2 > p1
+);
+-- The order items of a list of approvals, 'empresa|obra|tipo|pedido|item' items separated by @Separador
+-- (item: the input or service code).
+CREATE FUNCTION [fn_ListChaveAprovacaoPedido] (@Lista VARCHAR(MAX), @Separador VARCHAR(1))
+RETURNS TABLE AS RETURN (
+    SELECT CAST(LEFT(value, p1 - 1) AS INT) AS Empresa,
+           SUBSTRING(value, p1 + 1, p2 - p1 - 1) AS Obra,
+           CAST(SUBSTRING(value, p3 + 1, p4 - p3 - 1) AS INT) AS Pedido,
+           SUBSTRING(value, p4 + 1, LEN(value)) AS ItemPedido
+    FROM (SELECT value, p1, p2, p3, CHARINDEX('|', value, p3 + 1) AS p4
+          FROM (SELECT value, p1, p2, CHARINDEX('|', value, p2 + 1) AS p3
+                FROM (SELECT value, p1, CHARINDEX('|', value, p1 + 1) AS p2
+                      FROM (SELECT value, CHARINDEX('|', value) AS p1 FROM STRING_SPLIT(@Lista, @Separador)) AS Itens) AS Itens) AS Itens) AS Itens
+    WHERE p1 > 0 AND p2 > p1 AND p3 > p2 AND p4 > p3
+);
+-- The items of a list separated by @Separador (column value); the callers' third and fourth arguments
+-- (0 or NULL, '' or NULL or 0) leave the items as they are.
+CREATE FUNCTION [fnSplit] (@Lista VARCHAR(MAX), @Separador VARCHAR(1), @Arg3 INT, @Arg4 VARCHAR(MAX))
+RETURNS TABLE AS RETURN (
+    SELECT value FROM STRING_SPLIT(@Lista, @Separador)
+);
+-- The result of each account of a mask and year in a period (income statement): the entries (LancFiscal) of
+-- the account and of the accounts under it, credits less debits, dated from @DataIni to @DataMes (the last day
+-- of the period; @DataFim is the first day of its last month), of the companies in @Empresas (codes separated
+-- by commas) and of the work @ObraSCP (empty: all).
+CREATE FUNCTION [fn_MontarDRE] (@NumMsc SMALLINT, @Empresas VARCHAR(MAX), @Ano SMALLINT, @DataIni DATETIME, @DataFim DATETIME, @DataMes DATETIME, @ObraSCP VARCHAR(5))
+RETURNS TABLE AS RETURN (
+    SELECT NumMsc_plc, Ano_plc, Conta_plc, COALESCE(SUM(Valor), 0) AS SaldoAtual
+    FROM PlanoContas
+    LEFT JOIN (SELECT Conta_lf, CASE WHEN Acao_lf = 'D' THEN -Valor_lf ELSE Valor_lf END AS Valor
+               FROM LancFiscal
+               WHERE NumMsc_lf = @NumMsc AND Ano_lf = @Ano AND Data_lf >= @DataIni AND Data_lf <= @DataMes
+                 AND Empresa_lf IN (SELECT value FROM STRING_SPLIT(@Empresas, ','))
+                 AND (@ObraSCP = '' OR Obra_lf = @ObraSCP)) AS Lanc
+           ON Lanc.Conta_lf = Conta_plc OR Lanc.Conta_lf LIKE Conta_plc + '.%'
+    WHERE NumMsc_plc = @NumMsc AND Ano_plc = @Ano
+    GROUP BY NumMsc_plc, Ano_plc, Conta_plc
+);
+-- The same of the corporate entries (LancSocietario).
+CREATE FUNCTION [fn_MontarDRESocietario] (@NumMsc SMALLINT, @Empresas VARCHAR(MAX), @Ano SMALLINT, @DataIni DATETIME, @DataFim DATETIME, @DataMes DATETIME)
+RETURNS TABLE AS RETURN (
+    SELECT NumMsc_plc, Ano_plc, Conta_plc, COALESCE(SUM(Valor), 0) AS SaldoAtual
+    FROM PlanoContas
+    LEFT JOIN (SELECT Conta_ls, CASE WHEN Acao_ls = 'D' THEN -ValLanc_ls ELSE ValLanc_ls END AS Valor
+               FROM LancSocietario
+               WHERE NumMsc_ls = @NumMsc AND Ano_ls = @Ano AND Data_ls >= @DataIni AND Data_ls <= @DataMes
+                 AND Empresa_ls IN (SELECT value FROM STRING_SPLIT(@Empresas, ','))) AS Lanc
+           ON Lanc.Conta_ls = Conta_plc OR Lanc.Conta_ls LIKE Conta_plc + '.%'
+    WHERE NumMsc_plc = @NumMsc AND Ano_plc = @Ano
+    GROUP BY NumMsc_plc, Ano_plc, Conta_plc
 );
