@@ -39,7 +39,7 @@ namespace SqlServerStandIn
                     _with = query.GetRange(0, main);
                     query = query.GetRange(main, query.Count - main);
                 }
-                var items = Split(query, SelectList(query, out int end), end);
+                var items = SqlRewriter.Arguments(query, SelectList(query, out int end), end);
                 bool star = items.Any(x => x.Count > 0 && x[x.Count - 1].IsSymbol("*"));
                 string alias;
                 var item = !star && index >= 0 && index < items.Count ? items[index]
@@ -54,7 +54,7 @@ namespace SqlServerStandIn
         {
             int start = 1;
             if (start < q.Count && (q[start].Is("DISTINCT") || q[start].Is("ALL"))) start++;
-            if (start < q.Count && q[start].Is("TOP")) start = start + 1 < q.Count && q[start + 1].IsSymbol("(") ? Close(q, start + 1) + 1 : start + 2;
+            if (start < q.Count && q[start].Is("TOP")) start = start + 1 < q.Count && q[start + 1].IsSymbol("(") ? SqlRewriter.Close(q, start + 1) + 1 : start + 2;
             if (start < q.Count && q[start].Is("PERCENT")) start++;
             end = TopLevel(q, start, "FROM", "INTO", "WHERE", "GROUP", "HAVING", "ORDER", "UNION", "EXCEPT", "INTERSECT", "FOR", "OPTION");
             return start;
@@ -70,29 +70,6 @@ namespace SqlServerStandIn
                 else if (depth == 0 && words.Any(w => t[i].Is(w))) return i;
             }
             return t.Count;
-        }
-
-        private static int Close(List<SqlToken> t, int open)
-        {
-            for (int i = open, depth = 0; i < t.Count; i++)
-            {
-                if (t[i].IsSymbol("(")) depth++;
-                else if (t[i].IsSymbol(")") && --depth == 0) return i;
-            }
-            return t.Count - 1;
-        }
-
-        private static List<List<SqlToken>> Split(List<SqlToken> t, int from, int to)
-        {
-            var r = new List<List<SqlToken>> { new List<SqlToken>() };
-            for (int i = from, depth = 0; i < to; i++)
-            {
-                if (t[i].IsSymbol("(")) depth++;
-                else if (t[i].IsSymbol(")")) depth--;
-                if (depth == 0 && t[i].IsSymbol(",")) r.Add(new List<SqlToken>());
-                else r[r.Count - 1].Add(t[i]);
-            }
-            return r;
         }
 
         /// <summary>The name a select item comes back under: its alias (name = x, x AS name, x name) or the column it is.</summary>
@@ -179,7 +156,7 @@ namespace SqlServerStandIn
             if (text) return "VARCHAR";
             if (operands.Count > 1) return operands.Select(o => Expression(o, scope)).Aggregate((string)null, Combine);
             var f = e[0];
-            if (f.IsSymbol("(") && Close(e, 0) == e.Count - 1)
+            if (f.IsSymbol("(") && SqlRewriter.Close(e, 0) == e.Count - 1)
             {
                 var inner = e.GetRange(1, e.Count - 2);
                 if (inner.Count > 0 && inner[0].Is("SELECT"))
@@ -237,9 +214,9 @@ namespace SqlServerStandIn
             int open = e.FindIndex(x => x.IsSymbol("("));
             if (open > 0 && e.Take(open).All(x => x.Kind == TokenKind.Word || x.Kind == TokenKind.Name || x.IsSymbol(".")))
             {
-                int close = Close(e, open);
+                int close = SqlRewriter.Close(e, open);
                 if (close + 1 < e.Count && !e[close + 1].Is("OVER")) return null;
-                return Function(e[open - 1].Text.ToUpperInvariant(), Split(e, open + 1, close), scope);
+                return Function(e[open - 1].Text.ToUpperInvariant(), SqlRewriter.Arguments(e, open + 1, close), scope);
             }
             if (e.All(x => x.Kind == TokenKind.Word || x.Kind == TokenKind.Name || x.IsSymbol("."))) return Reference(e, scope);
             return null;
@@ -311,7 +288,7 @@ namespace SqlServerStandIn
             for (int i = from + 1; i < to; i++)
             {
                 if (!(scope[i].IsSymbol("(") && i + 1 < to && (scope[i + 1].Is("SELECT") || scope[i + 1].Is("WITH")))) continue;
-                int close = Close(scope, i), at = close + 1;
+                int close = SqlRewriter.Close(scope, i), at = close + 1;
                 if (at < to && scope[at].Is("AS")) at++;
                 if (at < to && (qualifier == null || string.Equals(scope[at].Text, qualifier, StringComparison.OrdinalIgnoreCase)))
                 {

@@ -236,7 +236,7 @@ namespace SqlServerStandIn
             return sb.ToString();
         }
 
-        private static int Close(List<SqlToken> tokens, int open)
+        internal static int Close(List<SqlToken> tokens, int open)
         {
             int depth = 0;
             for (int i = open; i < tokens.Count; i++)
@@ -331,7 +331,7 @@ namespace SqlServerStandIn
 
         private static SqlToken Sym(string s) { return new SqlToken(TokenKind.Symbol, s); }
 
-        private static List<List<SqlToken>> Arguments(List<SqlToken> t, int from, int to)
+        internal static List<List<SqlToken>> Arguments(List<SqlToken> t, int from, int to)
         {
             var args = new List<List<SqlToken>>();
             var cur = new List<SqlToken>();

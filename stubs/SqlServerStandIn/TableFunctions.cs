@@ -54,14 +54,14 @@ namespace SqlServerStandIn
             var parameters = new List<string>();
             if (i < s.Count && s[i].IsSymbol("("))
             {
-                int close = Close(s, i);
+                int close = SqlRewriter.Close(s, i);
                 for (int j = i + 1; j < close; j++)
                     if (s[j].Kind == TokenKind.Variable && (s[j - 1].IsSymbol("(") || s[j - 1].IsSymbol(","))) parameters.Add(s[j].Text);
                 i = close + 1;
             }
             if (i + 3 >= s.Count || !s[i].Is("RETURNS") || !s[i + 1].Is("TABLE") || !s[i + 2].Is("AS") || !s[i + 3].Is("RETURN")) return false;
             var body = s.GetRange(i + 4, s.Count - i - 4);
-            if (body.Count > 0 && body[0].IsSymbol("(") && Close(body, 0) == body.Count - 1) body = body.GetRange(1, body.Count - 2);
+            if (body.Count > 0 && body[0].IsSymbol("(") && SqlRewriter.Close(body, 0) == body.Count - 1) body = body.GetRange(1, body.Count - 2);
             Defined[name] = new Definition { Parameters = parameters, Body = body };
             return true;
         }
@@ -85,8 +85,8 @@ namespace SqlServerStandIn
                     continue;
                 }
                 if (r.Count > 1 && r[r.Count - 1].IsSymbol(".") && r[r.Count - 2].Text.Equals("dbo", StringComparison.OrdinalIgnoreCase)) r.RemoveRange(r.Count - 2, 2);
-                int close = Close(t, i + 1);
-                var arguments = Arguments(t, i + 2, close);
+                int close = SqlRewriter.Close(t, i + 1);
+                var arguments = SqlRewriter.Arguments(t, i + 2, close);
                 var body = new List<SqlToken>();
                 foreach (var x in definition.Body)
                 {
@@ -106,31 +106,6 @@ namespace SqlServerStandIn
                 i = close;
             }
             return r;
-        }
-
-        private static int Close(List<SqlToken> t, int open)
-        {
-            int depth = 0;
-            for (int i = open; i < t.Count; i++)
-            {
-                if (t[i].IsSymbol("(")) depth++;
-                else if (t[i].IsSymbol(")") && --depth == 0) return i;
-            }
-            return t.Count - 1;
-        }
-
-        private static List<List<SqlToken>> Arguments(List<SqlToken> t, int from, int to)
-        {
-            var args = new List<List<SqlToken>> { new List<SqlToken>() };
-            int depth = 0;
-            for (int i = from; i < to; i++)
-            {
-                if (t[i].IsSymbol("(")) depth++;
-                else if (t[i].IsSymbol(")")) depth--;
-                if (depth == 0 && t[i].IsSymbol(",")) { args.Add(new List<SqlToken>()); continue; }
-                args[args.Count - 1].Add(t[i]);
-            }
-            return args;
         }
     }
 }
