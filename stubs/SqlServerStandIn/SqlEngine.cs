@@ -64,9 +64,9 @@ namespace SqlServerStandIn
                 + "TSQL_COLUMNTYPE(p.type, 'NUMERIC_PRECISION') AS NUMERIC_PRECISION, TSQL_COLUMNTYPE(p.type, 'NUMERIC_SCALE') AS NUMERIC_SCALE "
                 + "FROM main.sqlite_master AS m JOIN pragma_table_info(m.name) AS p WHERE m.type IN ('table', 'view') AND m.name NOT LIKE 'sqlite!_%' ESCAPE '!'");
             // INFORMATION_SCHEMA.TABLES: the database's tables and views, and the session's temporary tables (tempdb's).
-            Run("CREATE TEMP VIEW IF NOT EXISTS \"INFORMATION_SCHEMA.TABLES\" AS SELECT '" + System.IO.Path.GetFileNameWithoutExtension(_db.DataSource).Replace("'", "''") + "' AS TABLE_CATALOG, 'dbo' AS TABLE_SCHEMA, name AS TABLE_NAME, "
+            Run("CREATE TEMP VIEW IF NOT EXISTS \"INFORMATION_SCHEMA.TABLES\" AS SELECT 'dbo' AS TABLE_SCHEMA, name AS TABLE_NAME, "
                 + "CASE type WHEN 'view' THEN 'VIEW' ELSE 'BASE TABLE' END AS TABLE_TYPE FROM main.sqlite_master WHERE type IN ('table', 'view') AND name NOT LIKE 'sqlite!_%' ESCAPE '!' "
-                + "UNION ALL SELECT 'tempdb', 'dbo', name, 'BASE TABLE' FROM temp.sqlite_master WHERE type = 'table'");
+                + "UNION ALL SELECT 'dbo', name, 'BASE TABLE' FROM temp.sqlite_master WHERE type = 'table'");
         }
 
         public void Dispose() { _db.Dispose(); }
