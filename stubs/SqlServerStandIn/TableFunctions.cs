@@ -35,13 +35,6 @@ namespace SqlServerStandIn
             };
         }
 
-        /// <summary>The inline table-valued functions a script (the schema) creates, kept before it runs.</summary>
-        public static void DefineAll(string script)
-        {
-            foreach (var statement in SqlRewriter.Split(SqlRewriter.Tokenize(script)))
-                if (statement[0].Is("CREATE")) Define(statement);
-        }
-
         /// <summary>CREATE [OR ALTER] FUNCTION name (...) RETURNS TABLE AS RETURN (query): keeps it and answers true.</summary>
         public static bool Define(List<SqlToken> s)
         {
