@@ -10,15 +10,6 @@ Public Class AnexoTests
         Me.api = api
     End Sub
 
-    Private Function Executar(sql As String) As Object
-        Using conexao As New SqlClient.SqlConnection(api.ConexaoBanco)
-            conexao.Open()
-            Using comando As New SqlClient.SqlCommand(sql, conexao)
-                Return comando.ExecuteScalar()
-            End Using
-        End Using
-    End Function
-
     ''' <summary>
     ''' A base64 file attached to a person: 070's manager reaches 004's repositories through the injector, writes the
     ''' file in the configured folder and links it (ArquivoVinculado) with its history row.
@@ -28,9 +19,9 @@ Public Class AnexoTests
         Dim pasta = Path.Combine(Path.GetTempPath(), "anexos-" & Guid.NewGuid().ToString("N"))
         Directory.CreateDirectory(pasta)
         Try
-            Executar("INSERT INTO AnexoChaveVinculo (Constante_acv, Tabela_acv, CampoAnexo_acv, CampoEmpresa_acv, Chave_acv) VALUES ('PESSOAS', 'Pessoas', 'Anexos_pes', '', 'Cod_pes')")
-            Executar($"INSERT INTO ConfigGerais (Item_cfg, Configuracao_cfg, Valor_cfg) VALUES ('ConfGeral', 'WCaminhoFoto', '{pasta}')")
-            Executar("INSERT INTO Pessoas (Cod_pes, Nome_pes) VALUES (7, 'Carla')")
+            api.Executar("INSERT INTO AnexoChaveVinculo (Constante_acv, Tabela_acv, CampoAnexo_acv, CampoEmpresa_acv, Chave_acv) VALUES ('PESSOAS', 'Pessoas', 'Anexos_pes', '', 'Cod_pes')")
+            api.Executar($"INSERT INTO ConfigGerais (Item_cfg, Configuracao_cfg, Valor_cfg) VALUES ('ConfGeral', 'WCaminhoFoto', '{pasta}')")
+            api.Executar("INSERT INTO Pessoas (Cod_pes, Nome_pes) VALUES (7, 'Carla')")
 
             Dim conteudo = Convert.ToBase64String(Encoding.UTF8.GetBytes("contrato assinado"))
             Dim resposta = api.Cliente.PostAsync("api/v1/Anexo/AnexarArquivosBase64Request", New StringContent(
@@ -40,8 +31,8 @@ Public Class AnexoTests
 
             Dim arquivo = Directory.GetFiles(pasta, "*.txt", SearchOption.AllDirectories).Single()
             Assert.Equal("contrato assinado", File.ReadAllText(arquivo))
-            Assert.Equal("/doc.txt", Executar("SELECT Caminho_arq FROM ArquivoVinculado WHERE Identificador_arq = 'PESSOAS 7' AND Empresa_arq = 1"))
-            Assert.Equal(arquivo, Executar("SELECT Caminho_harq FROM HistoricoArquivoVinculado WHERE Identificador_harq = 'PESSOAS 7' AND Acao_harq = 0"))
+            Assert.Equal("/doc.txt", api.Executar("SELECT Caminho_arq FROM ArquivoVinculado WHERE Identificador_arq = 'PESSOAS 7' AND Empresa_arq = 1"))
+            Assert.Equal(arquivo, api.Executar("SELECT Caminho_harq FROM HistoricoArquivoVinculado WHERE Identificador_harq = 'PESSOAS 7' AND Acao_harq = 0"))
         Finally
             Directory.Delete(pasta, True)
         End Try

@@ -48,6 +48,16 @@ Public Class ApiFixture
         Aguardar(porta, "the web host")
     End Sub
 
+    ''' <summary>Runs sql on the stand-in's database; the first column of its first row, if any.</summary>
+    Public Function Executar(sql As String) As Object
+        Using conexao As New SqlClient.SqlConnection(ConexaoBanco)
+            conexao.Open()
+            Using comando As New SqlClient.SqlCommand(sql, conexao)
+                Return comando.ExecuteScalar()
+            End Using
+        End Using
+    End Function
+
     Private Shared Function PortaLivre() As Integer
         Dim listener As New TcpListener(IPAddress.Loopback, 0)
         listener.Start()
