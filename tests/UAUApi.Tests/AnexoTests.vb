@@ -1,5 +1,4 @@
 Imports System.IO
-Imports System.Net
 Imports System.Text
 
 <Collection("Api")>
@@ -24,10 +23,8 @@ Public Class AnexoTests
             api.Executar("INSERT INTO Pessoas (Cod_pes, Nome_pes) VALUES (7, 'Carla')")
 
             Dim conteudo = Convert.ToBase64String(Encoding.UTF8.GetBytes("contrato assinado"))
-            Dim resposta = api.Cliente.PostAsync("api/v1/Anexo/AnexarArquivosBase64Request", New StringContent(
-                "{""empresa"":1,""usuario"":""ROOT"",""lista_arquivos"":[{""ConteudoArquivo"":""" & conteudo &
-                """,""Identificador"":""PESSOAS 7"",""NomeArquivo"":""doc"",""Extension"":""txt"",""Origem"":1}]}", Encoding.UTF8, "application/json")).Result
-            Assert.True(resposta.StatusCode = HttpStatusCode.OK, resposta.Content.ReadAsStringAsync().Result)
+            api.Postar("Anexo/AnexarArquivosBase64Request", "{""empresa"":1,""usuario"":""ROOT"",""lista_arquivos"":[{""ConteudoArquivo"":""" & conteudo &
+                """,""Identificador"":""PESSOAS 7"",""NomeArquivo"":""doc"",""Extension"":""txt"",""Origem"":1}]}")
 
             Dim arquivo = Directory.GetFiles(pasta, "*.txt", SearchOption.AllDirectories).Single()
             Assert.Equal("contrato assinado", File.ReadAllText(arquivo))

@@ -58,6 +58,14 @@ Public Class ApiFixture
         End Using
     End Function
 
+    ''' <summary>POSTs json to the route api/v1/rota; the answer's text, which must come with 200 OK.</summary>
+    Public Function Postar(rota As String, json As String) As String
+        Dim resposta = Cliente.PostAsync("api/v1/" & rota, New StringContent(json, Text.Encoding.UTF8, "application/json")).Result
+        Dim texto = resposta.Content.ReadAsStringAsync().Result
+        Assert.True(resposta.StatusCode = HttpStatusCode.OK, texto)
+        Return texto
+    End Function
+
     Private Shared Function PortaLivre() As Integer
         Dim listener As New TcpListener(IPAddress.Loopback, 0)
         listener.Start()
