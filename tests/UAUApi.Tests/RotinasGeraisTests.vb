@@ -1,0 +1,21 @@
+Imports Newtonsoft.Json.Linq
+
+<Collection("Api")>
+Public Class RotinasGeraisTests
+    Private ReadOnly api As ApiFixture
+
+    Public Sub New(api As ApiFixture)
+        Me.api = api
+    End Sub
+
+    ''' <summary>The products a company has units of (the query takes the company as a parameter).</summary>
+    <Fact>
+    Public Sub ProdutosDaEmpresaSaoOsDeSuasUnidades()
+        api.Executar("INSERT INTO Empresas (Codigo_emp, Desc_emp) VALUES (30, 'Trinta'), (31, 'Trinta e um')")
+        api.Executar("INSERT INTO PrdSrv (NumProd_psc, Descricao_psc) VALUES (30, 'Loja'), (31, 'Sala')")
+        api.Executar("INSERT INTO UnidadePer (Empresa_unid, Obra_unid, Prod_unid, NumPer_unid) VALUES (30, 'R1', 30, 1), (30, 'R1', 30, 2), (31, 'R2', 31, 1)")
+
+        Dim linhas = JArray.Parse(api.Postar("RotinasGerais/BuscaProdutos", "{""empresa"": 30}"))(0)("Table").Skip(1)
+        Assert.Equal({"30 Loja"}, linhas.Select(Function(l) $"{l("NumProd_psc")} {l("Descricao_psc")}"))
+    End Sub
+End Class
