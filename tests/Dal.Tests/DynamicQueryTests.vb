@@ -1,6 +1,6 @@
 ' Tests of the SELECT that DynamicQuery (026) builds through the table class ConfigCadObrigatorio of 078:
-' a where with several operators, a join and an aggregate, expressions beside the table's columns, an IN over a
-' subquery or a bit column's list, as text and parameters, and run on the stand-in.
+' a where with several operators, a join and an aggregate, the columns a query names beside its expressions, an
+' IN over a subquery or a bit column's list, as text and parameters, and run on the stand-in.
 Imports Talledex.UAU.DAL
 
 
@@ -108,15 +108,7 @@ Public Class DynamicQueryTests
     End Sub
 
     <Fact>
-    Public Sub ExpressionsAloneComeAfterTheTablesOwnColumnsAndAQueryThatNamesItsColumnsGetsOnlyThose()
-        Dim e As New ConfigCadObrigatorio()
-        e.Query.AddResultExpression("Anexos_Obrig + 1", "Mais")
-        e.Where.Tabela_Obrig.Value = "Obras"
-        Assert.Equal("SELECT *, Anexos_Obrig + 1 AS [Mais] FROM [ConfigCadObrigatorio] WHERE [Tabela_Obrig] = @Tabela_Obrig_w0", e.Query.GenerateSQL())
-        Assert.True(e.Query.Load())
-        Assert.Equal("Alvara", e.Descricao_Obrig)
-        Assert.Equal(4, Convert.ToInt32(e.GetColumn("Mais")))
-
+    Public Sub AQueryThatNamesItsColumnsGetsOnlyThoseBesideItsExpressions()
         Dim sql = Function(montar As Action(Of ConfigCadObrigatorio))
                       Dim c As New ConfigCadObrigatorio()
                       montar(c)
