@@ -245,6 +245,8 @@ namespace SqlServerStandIn
                 if (proc.Equals("sp_setapprole", StringComparison.OrdinalIgnoreCase) || proc.Equals("sp_unsetapprole", StringComparison.OrdinalIgnoreCase)) return;
                 throw new SqlServerError(2812, "Could not find stored procedure '" + name + "'.");
             }
+            if (first.Is("SELECT") && SelectInto(s, vars, output, done)) return;
+            if (first.Is("INSERT")) s = InsertColumns(s);
 
             // SELECT @a = x, @b = y FROM ...: the last row's values go to the variables.
             var assigned = new List<string>();
@@ -321,7 +323,7 @@ namespace SqlServerStandIn
                         // A computed column with no value to look at is typed as SQL Server types its expression.
                         if ((decl == null || decl == "BLOB") && (first.Is("SELECT") || first.Is("WITH")) && rows.All(r => r[index] is DBNull))
                         {
-                            if (types == null) types = new ExpressionTypes(q => Probe(q, vars), name => { object v; return vars.TryGetValue(name, out v) ? v : null; }, ViewSql);
+                            if (types == null) types = Types(vars);
                             try { decl = types.Column(s, i, reader.GetName(i)) ?? decl; } catch (Exception) { }
                         }
                         if (identityColumns.Contains(i)) decl = "NUMERIC(38,0)";
@@ -342,6 +344,58 @@ namespace SqlServerStandIn
                     bool counts = command != 0 && !_noCount;
                     output.Done(0x01 | (counts ? 0x10 : 0), command, counts ? Math.Max(0, reader.RecordsAffected) : 0, done);
                 }
+            }
+        }
+
+        /// <summary>SELECT ... INTO table FROM ...: the table is made with the query's columns, each of the type its source
+        /// column is declared with, and the query's rows go into it. False when the statement has no INTO.</summary>
+        private bool SelectInto(List<SqlToken> s, Dictionary<string, object> vars, TokenWriter output, byte done)
+        {
+            int into = -1;
+            for (int i = 1, depth = 0; i < s.Count && into < 0; i++)
+            {
+                if (s[i].IsSymbol("(")) depth++;
+                else if (s[i].IsSymbol(")")) depth--;
+                else if (depth == 0 && s[i].Is("FROM")) break;
+                else if (depth == 0 && s[i].Is("INTO")) into = i;
+            }
+            if (into < 0) return false;
+            int after = into + 2;
+            while (after + 1 < s.Count && s[after].IsSymbol(".")) after += 2; // dbo.Table
+            var table = s.GetRange(into + 1, after - into - 1);
+            var query = s.Take(into).Concat(s.Skip(after)).ToList();
+            var columns = new List<string>();
+            var types = Types(vars);
+            using (var cmd = Command(query, vars))
+            using (var reader = cmd.ExecuteReader())
+                for (int i = 0; i < reader.FieldCount; i++)
+                {
+                    string decl = FullDeclared(reader, i);
+                    if (decl == null) try { decl = types.Column(query, i, reader.GetName(i)); } catch (Exception) { }
+                    columns.Add("[" + reader.GetName(i) + "] " + decl);
+                }
+            Execute(new[] { "CREATE", "TABLE" }.Select(w => new SqlToken(TokenKind.Word, w)).Concat(table).Concat(SqlRewriter.Tokenize("(" + string.Join(", ", columns) + ")")).ToList(), vars, output, done);
+            Execute(new[] { "INSERT", "INTO" }.Select(w => new SqlToken(TokenKind.Word, w)).Concat(table).Concat(query).ToList(), vars, output, done);
+            return true;
+        }
+
+        /// <summary>INSERT [INTO] table VALUES/SELECT ... with no column list, into a table with an identity (an AUTOINCREMENT key):
+        /// SQL Server leaves the identity out, so the other columns are named.</summary>
+        private List<SqlToken> InsertColumns(List<SqlToken> s)
+        {
+            int at = s.Count > 1 && s[1].Is("INTO") ? 2 : 1;
+            if (at + 2 < s.Count && s[at + 1].IsSymbol(".")) at += 2; // dbo.Table
+            if (at + 1 >= s.Count || !(s[at + 1].Is("VALUES") || s[at + 1].Is("SELECT"))) return s;
+            using (var cmd = _db.CreateCommand())
+            {
+                cmd.CommandText = "SELECT group_concat('[' || name || ']', ', ') FROM pragma_table_info(@t) WHERE NOT (pk = 1 AND type = 'INTEGER') AND EXISTS "
+                    + "(SELECT 1 FROM sqlite_master WHERE name = @t COLLATE NOCASE AND sql LIKE '%AUTOINCREMENT%' UNION ALL SELECT 1 FROM temp.sqlite_master WHERE name = @t COLLATE NOCASE AND sql LIKE '%AUTOINCREMENT%')";
+                cmd.Parameters.AddWithValue("@t", s[at].Text);
+                var columns = cmd.ExecuteScalar() as string;
+                if (columns == null) return s;
+                var r = new List<SqlToken>(s);
+                r.InsertRange(at + 1, SqlRewriter.Tokenize("(" + columns + ")"));
+                return r;
             }
         }
 
@@ -388,6 +442,11 @@ namespace SqlServerStandIn
                 cmd.Parameters.AddWithValue("@n", name);
                 return cmd.ExecuteScalar() as string;
             }
+        }
+
+        private ExpressionTypes Types(Dictionary<string, object> vars)
+        {
+            return new ExpressionTypes(q => Probe(q, vars), name => { object v; return vars.TryGetValue(name, out v) ? v : null; }, ViewSql);
         }
 
         /// <summary>The declared type of the first column of a query, run for no rows.</summary>
