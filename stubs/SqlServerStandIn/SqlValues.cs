@@ -306,12 +306,10 @@ namespace SqlServerStandIn
             }
             if (t.StartsWith("DATE") || t.Contains("DATETIME"))
             {
-                DateTime? d = ParseDate(v);
-                if (d == null && v is string && style != null && !(style is DBNull) && Convert.ToInt32(style) == 103)
-                {
-                    DateTime x;
-                    if (DateTime.TryParseExact((string)v, new[] { "dd/MM/yyyy", "dd/MM/yyyy HH:mm:ss" }, Inv, DateTimeStyles.None, out x)) d = x;
-                }
+                // Text with '/' is read as its style says: 103 day first, 101 (and no style, as the us_english default) month first.
+                DateTime x;
+                bool dayFirst = style != null && !(style is DBNull) && Convert.ToInt32(style) == 103;
+                DateTime? d = v is string && DateTime.TryParseExact(((string)v).Trim(), dayFirst ? new[] { "d/M/yyyy", "d/M/yyyy H:mm:ss" } : new[] { "M/d/yyyy", "M/d/yyyy H:mm:ss" }, Inv, DateTimeStyles.None, out x) ? x : ParseDate(v);
                 if (d == null) return v;
                 return t == "DATE" ? FormatDate(d.Value.Date) : FormatDate(d.Value);
             }
