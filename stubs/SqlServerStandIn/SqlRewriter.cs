@@ -213,6 +213,7 @@ namespace SqlServerStandIn
             tokens = DeleteJoin(tokens);
             tokens = UpdateJoin(tokens);
             tokens = Apply(tokens);
+            tokens = NestedJoins(tokens);
             tokens = EqualsAliases(tokens);
             tokens = ForXml(tokens);
             tokens = Top(tokens);
@@ -541,6 +542,34 @@ namespace SqlServerStandIn
             return t;
         }
 
+        /// <summary>T-SQL's nested join, JOIN a [alias] JOIN b ON (b's condition) ON (a's condition): SQLite takes the inner joins
+        /// in parentheses, JOIN (a [alias] JOIN b ON ...) ON ....</summary>
+        private static List<SqlToken> NestedJoins(List<SqlToken> t)
+        {
+            Func<int, bool> joins = k => k < t.Count && (t[k].Is("JOIN") || t[k].Is("INNER") || t[k].Is("LEFT") || t[k].Is("RIGHT") || t[k].Is("FULL"));
+            for (int i = 0; i + 1 < t.Count; i++)
+            {
+                if (!t[i].Is("JOIN") || (i > 0 && t[i - 1].Is("CROSS"))) continue;
+                int at = t[i + 1].IsSymbol("(") ? Close(t, i + 1) + 1 : i + 2;
+                if (at < t.Count && t[at].Is("AS")) at++;
+                if (at < t.Count && (t[at].Kind == TokenKind.Word || t[at].Kind == TokenKind.Name) && !joins(at) && !t[at].Is("ON")) at++;
+                if (!joins(at)) continue;
+                int pending = 0, depth = 0, on = -1;
+                for (int j = at; j < t.Count && on < 0; j++)
+                {
+                    if (t[j].IsSymbol("(")) depth++;
+                    else if (t[j].IsSymbol(")") && depth-- == 0) break;
+                    else if (depth == 0 && t[j].Is("JOIN") && !t[j - 1].Is("CROSS")) pending++;
+                    else if (depth == 0 && t[j].Is("ON") && pending-- == 0) on = j;
+                }
+                if (on < 0) continue;
+                t = new List<SqlToken>(t);
+                t.Insert(on, Sym(")"));
+                t.Insert(i + 1, Sym("("));
+            }
+            return t;
+        }
+
         /// <summary>"alias = expression" in a select list (T-SQL's other way of naming a column) becomes "expression AS alias".</summary>
         private static List<SqlToken> EqualsAliases(List<SqlToken> t)
         {
@@ -609,19 +638,26 @@ namespace SqlServerStandIn
                 }
                 else { count = new List<SqlToken> { t[i + 1] }; after = i + 2; }
                 if (after < t.Count && t[after].Is("PERCENT")) after++;
-                // End of this query: the ')' that closes the group TOP stands in, or the end of the statement.
+                // End of this query: the ')' that closes the group TOP stands in, the UNION/EXCEPT/INTERSECT after it, or the end of the
+                // statement. A member of a UNION, EXCEPT or INTERSECT takes its LIMIT in a subquery of its own (SQLite has none on a member).
+                int select = t[start - 1].Is("SELECT") ? start - 1 : start - 2;
+                bool member = select > 0 && (t[select - 1].Is("ALL") || t[select - 1].Is("UNION") || t[select - 1].Is("EXCEPT") || t[select - 1].Is("INTERSECT"));
                 int depth = 0, end = t.Count;
                 for (int j = after; j < t.Count; j++)
                 {
                     if (t[j].IsSymbol("(")) depth++;
                     else if (t[j].IsSymbol(")")) { if (depth == 0) { end = j; break; } depth--; }
+                    else if (depth == 0 && (t[j].Is("UNION") || t[j].Is("EXCEPT") || t[j].Is("INTERSECT"))) { end = j; member = select >= 0; break; }
+                    else if (depth == 0 && member && t[j].Is("ORDER")) { end = j; break; } // the last member's ORDER BY orders them all
                 }
                 var tail = new List<SqlToken> { new SqlToken(TokenKind.Word, "LIMIT") };
                 tail.AddRange(count);
                 var r = new List<SqlToken>();
-                r.AddRange(t.GetRange(0, start));
+                r.AddRange(t.GetRange(0, member ? select : start));
+                if (member) r.AddRange(Tokenize("SELECT * FROM (").Concat(t.GetRange(select, start - select)));
                 r.AddRange(t.GetRange(after, end - after));
                 r.AddRange(tail);
+                if (member) r.Add(Sym(")"));
                 r.AddRange(t.GetRange(end, t.Count - end));
                 t = r;
             }
