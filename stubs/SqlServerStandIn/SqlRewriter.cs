@@ -453,21 +453,111 @@ namespace SqlServerStandIn
         }
 
         /// <summary>CROSS APPLY / OUTER APPLY (subquery) alias, over a subquery that doesn't refer to the tables before it: an inner or
-        /// left join of it on every row.</summary>
+        /// left join of it on every row. An OUTER APPLY of a subquery that gives one row may refer to them (SQLite's joins may not):
+        /// it goes, and each of its columns that the query reads becomes the subquery itself, correlated, selecting that column.</summary>
         private static List<SqlToken> Apply(List<SqlToken> t)
         {
             for (int i = 0; i + 2 < t.Count; i++)
             {
                 if (!((t[i].Is("CROSS") || t[i].Is("OUTER")) && t[i + 1].Is("APPLY") && t[i + 2].IsSymbol("("))) continue;
-                int at = Close(t, i + 2) + 1;
+                int close = Close(t, i + 2), at = close + 1;
                 if (at < t.Count && t[at].Is("AS")) at++;
                 if (at < t.Count && (t[at].Kind == TokenKind.Word || t[at].Kind == TokenKind.Name)) at++;
+                if (t[i].Is("OUTER") && OneRow(t.GetRange(i + 3, close - i - 3)))
+                {
+                    t = ApplyColumns(t, i, close, at);
+                    i--;
+                    continue;
+                }
                 t = new List<SqlToken>(t);
                 t.InsertRange(at, Tokenize("ON 1 = 1"));
                 t[i] = new SqlToken(TokenKind.Word, t[i].Is("OUTER") ? "LEFT" : "INNER");
                 t[i + 1] = new SqlToken(TokenKind.Word, "JOIN");
             }
             return t;
+        }
+
+        /// <summary>A query that gives one row: SELECT TOP 1, an aggregate with no GROUP BY, or a SELECT with no FROM.</summary>
+        private static bool OneRow(List<SqlToken> q)
+        {
+            if (q.Count < 5 || !q[0].Is("SELECT")) return false;
+            if (q[1].Is("TOP")) return q[2].Text == "1" || (q[2].IsSymbol("(") && q[3].Text == "1" && q[4].IsSymbol(")"));
+            bool aggregate = false, from = false;
+            for (int k = 1, depth = 0; k < q.Count; k++)
+            {
+                if (q[k].IsSymbol("(")) depth++;
+                else if (q[k].IsSymbol(")")) depth--;
+                else if (depth == 0 && (q[k].Is("GROUP") || q[k].Is("UNION"))) return false;
+                else if (depth == 0 && q[k].Is("FROM")) from = true;
+                else if (!from && k + 1 < q.Count && q[k + 1].IsSymbol("(") && (q[k].Is("COUNT") || q[k].Is("SUM") || q[k].Is("MAX") || q[k].Is("MIN") || q[k].Is("AVG"))) aggregate = true;
+            }
+            return aggregate || !from;
+        }
+
+        /// <summary>The OUTER APPLY at i (its subquery closed at close, its alias just before end) taken out of t; in the query it stands
+        /// in, alias.column, and a column of the subquery named alone outside other subqueries, become (SELECT column FROM (subquery)).</summary>
+        private static List<SqlToken> ApplyColumns(List<SqlToken> t, int i, int close, int end)
+        {
+            var query = t.GetRange(i + 3, close - i - 3);
+            string alias = end > close + 1 ? t[end - 1].Text : null;
+            int items = query[1].Is("TOP") ? (query[2].IsSymbol("(") ? Close(query, 2) + 1 : 3) : 1, from = items;
+            for (int depth = 0; from < query.Count && !(depth == 0 && query[from].Is("FROM")); from++)
+                depth += query[from].IsSymbol("(") ? 1 : query[from].IsSymbol(")") ? -1 : 0;
+            var names = new HashSet<string>(StringComparer.OrdinalIgnoreCase);
+            foreach (var item in Arguments(query, items, from))
+            {
+                var last = item[item.Count - 1];
+                var before = item.Count > 1 ? item[item.Count - 2] : null;
+                if (item.Count > 2 && item[1].IsSymbol("=")) names.Add(item[0].Text);
+                else if ((last.Kind == TokenKind.Word || last.Kind == TokenKind.Name) && (before == null || before.Kind != TokenKind.Symbol || before.IsSymbol(")") || before.IsSymbol("."))) names.Add(last.Text);
+            }
+            // The query the APPLY stands in: from its '(' or UNION/EXCEPT/INTERSECT (or its statement's first SELECT) to the next.
+            Func<SqlToken, bool> compound = x => x.Is("UNION") || x.Is("EXCEPT") || x.Is("INTERSECT");
+            int open = i, stop = end;
+            for (int depth = 0; open >= 0 && !(depth == 0 && compound(t[open])); open--)
+            {
+                if (t[open].IsSymbol(")")) depth++;
+                else if (t[open].IsSymbol("(") && depth-- == 0) break;
+            }
+            for (int depth = 0; stop < t.Count && !(depth == 0 && compound(t[stop])); stop++)
+            {
+                if (t[stop].IsSymbol("(")) depth++;
+                else if (t[stop].IsSymbol(")") && depth-- == 0) break;
+            }
+            if (open < 0) open = t.FindIndex(x => x.Is("SELECT")) - 1;
+            var r = new List<SqlToken>();
+            var parentheses = new Stack<int>(); // where each '(' around k opens
+            bool list = false; // in the select list of that query
+            for (int k = 0; k < t.Count; k++)
+            {
+                if (k == i) { k = end - 1; continue; }
+                if (t[k].IsSymbol("(")) parentheses.Push(k);
+                else if (t[k].IsSymbol(")") && parentheses.Count > 0) parentheses.Pop();
+                bool inside = k > open && k < stop, level = inside && !parentheses.Any(p => p > open), word = t[k].Kind == TokenKind.Word || t[k].Kind == TokenKind.Name;
+                if (level && (t[k].Is("SELECT") || t[k].Is("FROM") || t[k].Is("WHERE") || t[k].Is("GROUP") || t[k].Is("ORDER"))) list = t[k].Is("SELECT");
+                string column = null;
+                if (inside && alias != null && word && t[k].Text.Equals(alias, StringComparison.OrdinalIgnoreCase) && k + 2 < t.Count && t[k + 1].IsSymbol(".") && !t[k - 1].IsSymbol("."))
+                {
+                    column = t[k + 2].Text;
+                    k += 2;
+                }
+                else if (inside && word && names.Contains(t[k].Text) && !parentheses.Any(p => p > open && t[p + 1].Is("SELECT"))
+                         && ((t[k - 1].Kind == TokenKind.Symbol && !t[k - 1].IsSymbol(")") && !t[k - 1].IsSymbol(".")) || (IsClauseWord(t[k - 1]) && !t[k - 1].Is("AS")))
+                         && !(k + 1 < t.Count && (t[k + 1].IsSymbol(".") || t[k + 1].IsSymbol("("))))
+                    column = t[k].Text;
+                if (column == null) { r.Add(t[k]); continue; }
+                // A select-list item that is the column alone keeps its name.
+                bool item = level && list && (r[r.Count - 1].IsSymbol(",") || r[r.Count - 1].Is("SELECT") || r[r.Count - 1].Is("DISTINCT"))
+                    && (k + 1 == t.Count || t[k + 1].IsSymbol(",") || t[k + 1].Is("FROM"));
+                r.AddRange(Tokenize("(SELECT"));
+                r.Add(new SqlToken(TokenKind.Name, column));
+                r.AddRange(Tokenize("FROM ("));
+                r.AddRange(query);
+                r.Add(Sym(")"));
+                r.Add(Sym(")"));
+                if (item) r.AddRange(new[] { new SqlToken(TokenKind.Word, "AS"), new SqlToken(TokenKind.Name, column) });
+            }
+            return r;
         }
 
         /// <summary>(SELECT items FROM ... FOR XML PATH('x')) (T-SQL's way of joining rows into one text): each row's items as FOR XML
