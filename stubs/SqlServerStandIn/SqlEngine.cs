@@ -329,6 +329,9 @@ namespace SqlServerStandIn
                         if (identityColumns.Contains(i)) decl = "NUMERIC(38,0)";
                         else if (decl == "DECIMAL" || decl == "NUMERIC" || decl == "DECIMAL_REAL" || decl == "NUMERIC_REAL") decl = FullDeclared(reader, i) ?? decl;
                         else if (decl == "TEXT" && SqlValues.LooksLikeDates(rows.Select(r => r[index])) && FullDeclared(reader, i) == null) decl = null;
+                        // Other text that reads as dates, from an expression or a view's UNION (no declared type): typed as SQL Server types it.
+                        else if (decl == "TEXT" && (first.Is("SELECT") || first.Is("WITH")) && rows.All(r => r[index] is DBNull || SqlValues.ParseDate(r[index]) != null) && FullDeclared(reader, i) == null)
+                            try { decl = (types ?? (types = Types(vars))).Column(s, i, reader.GetName(i)) ?? decl; } catch (Exception) { }
                         columns.Add(SqlValues.ColumnFor(reader.GetName(i), decl, rows.Select(r => r[index])));
                     }
                     if (_browse) AddBrowseInfo(reader, columns);
