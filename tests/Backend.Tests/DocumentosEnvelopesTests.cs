@@ -1,0 +1,43 @@
+// The processes an envelope is linked to, as the signed document's comments read them (054 DocumentosEnvelopesService,
+// found through the unit of work), on the stand-in.
+using System.Data;
+using System.Data.SqlClient;
+using System.Linq;
+using Talledex.UAU.Dal.Contracts;
+using Talledex.UAU.Dal.Contracts.Services;
+using Xunit;
+
+namespace Backend.Tests
+{
+    [Collection("SqlServerStandIn")]
+    public class DocumentosEnvelopesTests
+    {
+        private readonly SqlServerStandInFixture _db;
+
+        public DocumentosEnvelopesTests(SqlServerStandInFixture db)
+        {
+            _db = db;
+            TestAppSettings.Set("UAUConnection", db.ConnectionString);
+        }
+
+        [Fact]
+        public void EnvelopeGivesOneLinkedProcessOfEachKind()
+        {
+            using (var c = _db.Open())
+            using (var cmd = new SqlCommand(
+                "CREATE TABLE Envelopes (Num_env INT) CREATE TABLE EnvelopeProcessoVincVenda (NumEnv_epvv INT, Empresa_epvv SMALLINT, Obra_epvv VARCHAR(5), Venda_epvv INT) " +
+                "CREATE TABLE EnvelopeProcessoVincPessoa (NumEnv_envp INT, CodPes_envp INT) " +
+                "CREATE TABLE EnvelopeProcessoVincPgto (NumEnv_epvp INT, Empresa_epvp SMALLINT, Obra_epvp VARCHAR(5), Processo_epvp INT) " +
+                "INSERT INTO Envelopes VALUES (8) INSERT INTO EnvelopeProcessoVincVenda VALUES (8, 2, 'OB1', 10) " +
+                "INSERT INTO EnvelopeProcessoVincVenda VALUES (8, 2, 'OB1', 11) INSERT INTO EnvelopeProcessoVincPessoa VALUES (8, 77)", c))
+                cmd.ExecuteNonQuery();
+
+            using (IUauSqlUnitOfWork uow = UauUnitOfWorkEx.SqlNewUnitOfWork())
+            {
+                DataTable links = uow.NewService<IDocumentosEnvelopesService>().ConsultarProcessoVincDocumentID("8");
+                Assert.Equal(new[] { "Venda 10", "Pessoa 77" }, links.AsEnumerable().Select(r => r["Tipo"] + " " + r["Processo"]));
+                Assert.Equal((short)2, links.Rows[0]["Empresa"]);
+            }
+        }
+    }
+}
