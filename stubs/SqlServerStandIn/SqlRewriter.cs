@@ -188,6 +188,8 @@ namespace SqlServerStandIn
                     continue;
                 }
                 if (m == null) continue;
+                // The value of a CONVERT with a style is read by that style (103: day first) when converted.
+                if (i > 3 && tokens[i - 4].Is("TSQL_CONVERT") && tokens[i - 1].IsSymbol(",") && i + 2 < tokens.Count && tokens[i + 1].IsSymbol(",") && !tokens[i + 2].Is("NULL")) continue;
                 int a = int.Parse(m.Groups[1].Value), b = int.Parse(m.Groups[2].Value), y = int.Parse(m.Groups[3].Value);
                 int month = dayFirst ? b : a, day = dayFirst ? a : b;
                 if (month < 1 || month > 12 || day < 1 || day > DateTime.DaysInMonth(y, month)) continue;
