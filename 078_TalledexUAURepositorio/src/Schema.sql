@@ -9392,6 +9392,7 @@ CREATE TABLE [NotasFiscaisEntArquivosXML] (
     [ArquivoXML_nfe] VARBINARY(MAX),
     [DataCad_nfe] DATETIME,
     [Status_nfe] TINYINT,
+    [CNPJDestinatario_nfe] VARCHAR(14),
     PRIMARY KEY ([Identificador_nfe])
 );
 CREATE TABLE [NotasFiscaisEntEndereco] (
