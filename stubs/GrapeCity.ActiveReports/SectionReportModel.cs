@@ -65,7 +65,7 @@ namespace GrapeCity.ActiveReports.SectionReportModel
         public SummaryFunc SummaryFunc { get; set; }
         public string SummaryGroup { get; set; }
         public bool CountNullValues { get; set; }
-        public bool DistinctField { get; set; }
+        public string DistinctField { get; set; }
         public System.Globalization.CultureInfo CurrencyCulture { get; set; }
         public bool CanGrow { get; set; } = true;
         public bool CanShrink { get; set; }
