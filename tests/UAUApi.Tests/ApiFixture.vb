@@ -66,6 +66,15 @@ Public Class ApiFixture
         Return texto
     End Function
 
+    ''' <summary>
+    ''' Gives the API's login every right in a program: the site runs without its sign-in handler, so the
+    ''' permission checks ask for the empty login.
+    ''' </summary>
+    Public Sub Permitir(programa As String)
+        Executar("INSERT INTO Usuarios (Login_usr, Nome_usr) SELECT '', 'API' WHERE NOT EXISTS (SELECT 1 FROM Usuarios WHERE Login_usr = '')")
+        Executar($"INSERT INTO UsrProg (User_up, Prog_up, Atrib_up) VALUES ('', '{programa}', 126)")
+    End Sub
+
     Private Shared Function PortaLivre() As Integer
         Dim listener As New TcpListener(IPAddress.Loopback, 0)
         listener.Start()
