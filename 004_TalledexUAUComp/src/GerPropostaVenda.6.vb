@@ -75,7 +75,7 @@ Partial Public Class GerPropostaVenda
                 .Where.NumProp_ppar.Value = NumProp_ppar
 
                 If Not exibeParcelasRecebidas Then
-                    .Query.AddWhereParemeter(DAL.WhereParameter.Conj.AND_, "Num_ppr", SqlDbType.BigInt, DAL.WhereParameter.Operand.NotNull, 0)
+                    .Query.AddWhereParemeter(DAL.WhereParameter.Conj.AND_, "Num_ppr", SqlDbType.BigInt, DAL.WhereParameter.Operand.IsNull, 0)
                 End If
 
                 ' An order value that no Case covers adds no ORDER BY, so the row order is then up

@@ -10,7 +10,7 @@ Partial Public MustInherit Class _PropostaParcela
 	''' The field positions cache, passed to GetField together with the column name on every
 	''' read.
 	''' </summary>
-	Private fields As MyFields
+	Private fields As New MyFields()
 
 #Region " String Properties "
 	Public Overridable Property s_AmortParc_ppar As String
