@@ -16,4 +16,21 @@ Public Class PessoasTests
         Dim linhas = JArray.Parse(api.Postar("Pessoas/BuscaRapidaPes", "{""valor"": ""quintela""}"))(0)("Table").Skip(1)
         Assert.Equal({"601", "603"}, linhas.Select(Function(l) CStr(l("Cod_pes"))))
     End Sub
+
+    ''' <summary>
+    ''' A new natural person is saved under the next code, which the answer hands back, with its individual data.
+    ''' </summary>
+    <Fact>
+    Public Sub PessoaFisicaGravadaRecebeCodigoNovoComSeusDados()
+        api.Executar("INSERT INTO Usuarios (Login_usr, Nome_usr) VALUES ('CADPES', 'Cadastro')")
+        Dim corpo = "{""info_pes"":{""cod_pes"":0,""nome_pes"":""Elisa Rocha"",""tipo_pes"":0,""cpf_pes"":""86288366757"",""status_pes"":1," &
+            """dtnasc_pes"":""1992-03-04"",""dtcad_pes"":""2024-01-10"",""usrcad_pes"":""CADPES"",""atinat_pes"":0," &
+            """cadastradoprefeituragyn_pes"":false,""habilitadoriscosacado_pes"":false},""info_pesfis"":{""cod_pf"":0,""sexo_pf"":1,""estciv_pf"":0}}"
+        Dim texto = api.Postar("Pessoas/GravarPessoa", corpo)
+
+        Dim codigo = JObject.Parse(texto).Value(Of Integer)("CodigoPessoa")
+        Assert.True(JObject.Parse(texto).Value(Of Boolean)("Sucesso"), texto)
+        Assert.Equal("Elisa Rocha", api.Executar($"SELECT Nome_pes FROM Pessoas WHERE Cod_pes = {codigo} AND Cpf_pes = '86288366757'"))
+        Assert.Equal(1, CInt(api.Executar($"SELECT Sexo_pf FROM PesFis WHERE Cod_pf = {codigo}")))
+    End Sub
 End Class

@@ -18,4 +18,19 @@ Public Class RotinasGeraisTests
         Dim linhas = JArray.Parse(api.Postar("RotinasGerais/BuscaProdutos", "{""empresa"": 30}"))(0)("Table").Skip(1)
         Assert.Equal({"30 Loja"}, linhas.Select(Function(l) $"{l("NumProd_psc")} {l("Descricao_psc")}"))
     End Sub
+
+    ''' <summary>
+    ''' A general query saved with a numeric parameter (written &lt;codigo&gt; in its SQL) answers with the rows of the
+    ''' value the parameter is given when it runs.
+    ''' </summary>
+    <Fact>
+    Public Sub ConsultaGeralGravadaRodaComOValorDoParametro()
+        api.Permitir("GECONSGER")
+        api.Executar("INSERT INTO Pessoas (Cod_pes, Nome_pes) VALUES (61, 'Gil')")
+        Dim numero = api.Postar("RotinasGerais/InserirConsultaGeral", "{""ClausulaSql"":""SELECT Cod_pes, Nome_pes FROM Pessoas WHERE Cod_pes = <codigo>""," &
+            """Descricao"":""Pessoa"",""CodigoPasta"":""01"",""Status"":0,""Parametros"":[{""Parametro"":""codigo"",""Descricao"":""Código""," &
+            """Tipo"":3,""Origem"":0,""Restrito"":0,""MultiSelecao"":0,""Valor"":""1""}]}")
+        Dim linhas = JArray.Parse(api.Postar("RotinasGerais/ExecutarConsultaGeral", $"{{""Id"":{numero},""Personalizado"":1,""Parameters"":[""codigo"",""61""]}}"))
+        Assert.Equal("Gil", linhas.Single().Value(Of String)("Nome_pes"))
+    End Sub
 End Class
