@@ -1,0 +1,34 @@
+Imports System.Net
+Imports System.Text
+
+<Collection("Api")>
+Public Class BoletoServicesTests
+    Private ReadOnly api As ApiFixture
+
+    Public Sub New(api As ApiFixture)
+        Me.api = api
+    End Sub
+
+    ''' <summary>
+    ''' A slip's printed message: the fields of the instruction are filled from the installment the slip pays (its
+    ''' number and total, sale, works, value and due date), in capitals.
+    ''' </summary>
+    <Fact>
+    Public Sub MensagemDoBoletoPreencheOsCamposComSuaParcela()
+        api.Executar("INSERT INTO Empresas (Codigo_emp, Desc_emp) VALUES (2, 'Beta')")
+        api.Executar("INSERT INTO Obras (Empresa_obr, Cod_obr, Descr_obr) VALUES (2, 'OB5', 'Vila')")
+        api.Executar("INSERT INTO Pessoas (Cod_pes, Nome_pes) VALUES (8, 'Davi')")
+        api.Executar("INSERT INTO Bancos (Numero_banco, Nome_banco) VALUES (1, 'Banco do Brasil')")
+        api.Executar("INSERT INTO Parcelas (Tipo_par, Descricao_par) VALUES ('P', 'Parcela')")
+        api.Executar("INSERT INTO Boleto (SeuNum_Bol, Banco_Bol, ClienteVen_Bol, Empresa_bol) VALUES (55, 1, 8, 2)")
+        api.Executar("INSERT INTO RecebAuto (SeuNum_Rea, Banco_Rea, NumParcPrc_Rea, TipoPrc_Rea, NumParcGerPrc_Rea, Empresa_rea, ObraPrc_Rea, NumVendPrc_Rea, ValorPar_Rea) VALUES (55, 1, 3, 'P', 1, 2, 'OB5', 10, 100.5)")
+        api.Executar("INSERT INTO ContasReceber (NumParc_Prc, Tipo_Prc, NumParcGer_Prc, Empresa_prc, Obra_Prc, NumVend_prc, Data_Prc, TotParcGrupo_prc) VALUES (3, 'P', 1, 2, 'OB5', 10, '2024-02-10', 12)")
+
+        Dim resposta = api.Cliente.PostAsync("api/v1/BoletoServices/ObterMensagemDoBoleto", New StringContent(
+            "{""seu_numero"":55,""cod_banco"":1,""cod_empresa"":2,""carteira"":""17"",""instrucao"":""Parcela [Nº da Parcela]/[Total de Parcela] da venda [Nº Venda] obra [Obra], valor [Valor da Parcela], vence em [Data de Vencimento]""}",
+            Encoding.UTF8, "application/json")).Result
+        Dim texto = resposta.Content.ReadAsStringAsync().Result
+        Assert.True(resposta.StatusCode = HttpStatusCode.OK, texto)
+        Assert.Equal("""PARCELA 3  /12  DA VENDA 10     OBRA OB5  , VALOR 100,50, VENCE EM 10/02/2024""", texto)
+    End Sub
+End Class
