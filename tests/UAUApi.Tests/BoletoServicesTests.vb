@@ -1,6 +1,3 @@
-Imports System.Net
-Imports System.Text
-
 <Collection("Api")>
 Public Class BoletoServicesTests
     Private ReadOnly api As ApiFixture
@@ -24,11 +21,8 @@ Public Class BoletoServicesTests
         api.Executar("INSERT INTO RecebAuto (SeuNum_Rea, Banco_Rea, NumParcPrc_Rea, TipoPrc_Rea, NumParcGerPrc_Rea, Empresa_rea, ObraPrc_Rea, NumVendPrc_Rea, ValorPar_Rea) VALUES (55, 1, 3, 'P', 1, 2, 'OB5', 10, 100.5)")
         api.Executar("INSERT INTO ContasReceber (NumParc_Prc, Tipo_Prc, NumParcGer_Prc, Empresa_prc, Obra_Prc, NumVend_prc, Data_Prc, TotParcGrupo_prc) VALUES (3, 'P', 1, 2, 'OB5', 10, '2024-02-10', 12)")
 
-        Dim resposta = api.Cliente.PostAsync("api/v1/BoletoServices/ObterMensagemDoBoleto", New StringContent(
-            "{""seu_numero"":55,""cod_banco"":1,""cod_empresa"":2,""carteira"":""17"",""instrucao"":""Parcela [Nº da Parcela]/[Total de Parcela] da venda [Nº Venda] obra [Obra], valor [Valor da Parcela], vence em [Data de Vencimento]""}",
-            Encoding.UTF8, "application/json")).Result
-        Dim texto = resposta.Content.ReadAsStringAsync().Result
-        Assert.True(resposta.StatusCode = HttpStatusCode.OK, texto)
+        Dim texto = api.Postar("BoletoServices/ObterMensagemDoBoleto",
+            "{""seu_numero"":55,""cod_banco"":1,""cod_empresa"":2,""carteira"":""17"",""instrucao"":""Parcela [Nº da Parcela]/[Total de Parcela] da venda [Nº Venda] obra [Obra], valor [Valor da Parcela], vence em [Data de Vencimento]""}")
         Assert.Equal("""PARCELA 3  /12  DA VENDA 10     OBRA OB5  , VALOR 100,50, VENCE EM 10/02/2024""", texto)
     End Sub
 End Class

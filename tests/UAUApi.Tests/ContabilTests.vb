@@ -1,5 +1,3 @@
-Imports System.Net
-Imports System.Text
 Imports Newtonsoft.Json.Linq
 
 <Collection("Api")>
@@ -22,10 +20,7 @@ Public Class ContabilTests
         api.Executar("INSERT INTO LancFiscal (Empresa_lf, Num_lf, Conta_lf, Acao_lf, Valor_lf, MesFisc_lf, Ano_lf, Tipo_lf) VALUES (3, 4, '1.1', 'D', 70, '2024-04-01', 2024, 1)")
         api.Executar("INSERT INTO LancFiscal (Empresa_lf, Num_lf, Conta_lf, Acao_lf, Valor_lf, MesFisc_lf, Ano_lf, Tipo_lf) VALUES (3, 5, '1.1', 'C', 90, '2024-02-01', 2024, 9)")
 
-        Dim resposta = api.Cliente.PostAsync("api/v1/Contabil/ConsultarSaldoDeContas",
-            New StringContent("{""Empresa"":3,""MesAno"":""2024-03-01"",""Tipo"":""9""}", Encoding.UTF8, "application/json")).Result
-        Dim texto = resposta.Content.ReadAsStringAsync().Result
-        Assert.True(resposta.StatusCode = HttpStatusCode.OK, texto)
+        Dim texto = api.Postar("Contabil/ConsultarSaldoDeContas", "{""Empresa"":3,""MesAno"":""2024-03-01"",""Tipo"":""9""}")
         Assert.Equal({"1.1 D 50 03/2024", "1.1 C 15 02/2024"}, JArray.Parse(texto).Select(
             Function(s) $"{s("Conta")} {s("CreditoDebito")} {CDec(s("Valor"))} {CDate(s("Mes")):MM/yyyy}"))
     End Sub
