@@ -256,14 +256,15 @@ Public Class GerMarcaModelo
     ''' </summary>
     ''' <param name="DescricaoMarca">Descrição da Marca/Modelo.</param>
     ''' <returns>Repositório de marcas/modelos.</returns>
-    Public Function ConsultarMarcaPorDescricao(ByVal DescricaoMarca As Integer) As UAU.Repositorio.MarcaModelo
+    Public Function ConsultarMarcaPorDescricao(ByVal DescricaoMarca As String) As UAU.Repositorio.MarcaModelo
 
         Dim marcaModelo As New UAU.Repositorio.MarcaModelo
 
         Try
             With marcaModelo
-                .Where.Codigo_marc.Operator = WhereParameter.Operand.Like
-                .Where.Codigo_marc.Value = .Query.Load()
+                .Where.Desc_marc.Operator = WhereParameter.Operand.Like
+                .Where.Desc_marc.Value = DescricaoMarca
+                .Query.Load()
             End With
             Return marcaModelo
         Catch ex As Exception
