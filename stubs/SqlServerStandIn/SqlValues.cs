@@ -153,6 +153,7 @@ namespace SqlServerStandIn
             c.CreateFunction("SPACE", (object n) => n == null || n is DBNull || Convert.ToInt64(n) < 0 ? null : new string(' ', (int)Math.Min(Convert.ToInt64(n), 8000)));
             c.CreateFunction("REPLICATE", (object s, object n) => s == null || s is DBNull || n == null || n is DBNull || Convert.ToInt64(n) < 0 ? null : string.Concat(Enumerable.Repeat(ToText(s), (int)Math.Min(Convert.ToInt64(n), 8000))));
             c.CreateFunction("TSQL_COLUMNTYPE", (string declared, string part) => ColumnType(declared, part));
+            c.CreateFunction("ISNUMERIC", (object v) => v is long || v is double || v is string && double.TryParse((string)v, NumberStyles.Any, Inv, out _) ? 1L : 0L);
         }
 
         /// <summary>T-SQL's STUFF: s with n characters from start (1-based) replaced by with; NULL where start is outside s or n is negative.</summary>
