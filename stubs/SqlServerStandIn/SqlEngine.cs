@@ -23,6 +23,7 @@ namespace SqlServerStandIn
         /// <summary>Runs a T-SQL script (batches split by GO lines); a table that is already there is kept.</summary>
         public void LoadSchema(string script)
         {
+            TableFunctions.DefineAll(script);
             using (var s = Open())
             {
                 foreach (string batch in Regex.Split(script, @"^\s*GO\s*;?\s*$", RegexOptions.Multiline | RegexOptions.IgnoreCase))

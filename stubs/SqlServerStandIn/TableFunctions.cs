@@ -35,6 +35,14 @@ namespace SqlServerStandIn
             };
         }
 
+        /// <summary>The inline table-valued functions a script (the schema) creates, kept before it runs: on a database kept from
+        /// an earlier start the script stops at its first table, which is there already, before any CREATE FUNCTION.</summary>
+        public static void DefineAll(string script)
+        {
+            foreach (var statement in SqlRewriter.Split(SqlRewriter.Tokenize(script)))
+                if (statement[0].Is("CREATE")) Define(statement);
+        }
+
         /// <summary>CREATE [OR ALTER] FUNCTION name (...) RETURNS TABLE AS RETURN (query): keeps it and answers true.</summary>
         public static bool Define(List<SqlToken> s)
         {
