@@ -45,14 +45,11 @@ Namespace Importacao.Prospect
         End Property
         
         '''<summary>
-        '''  Looks up a localized string similar to &lt;?xml version="1.0" encoding="utf-8"?&gt;
-        '''&lt;xs:schema ... &gt;
-        '''  &lt;xs:element name="LoteProspect" type="LoteProspectType"/&gt;
-        ''' [rest of string was truncated]&quot;;.
+        '''  The schema of the prospect import (root LoteProspect): the schema of the class the document is read into.
         '''</summary>
         Friend Shared ReadOnly Property ProspectXSD() As String
             Get
-                Return ResourceManager.GetString("ProspectXSD", resourceCulture)
+                Return Talledex.UAU.Comp.Utilitarios.Web.XML.XMLSerializador.EsquemaDaClasse(GetType(Prospects.ImportacaoProspect.LoteProspect))
             End Get
         End Property
     End Class
