@@ -387,9 +387,9 @@ Namespace Prospects.ImportacaoProspect
 
                         'faz a verificação do XML com o que está no banco de dados
                         If Not String.IsNullOrEmpty(.CPF_ppt) Then
-                            ' The second argument is 1 for TPesFisJur.Item0 and 0 for any other
-                            ' type.
-                            If GerProspect.ValidaCPF_CNPJ(.CPF_ppt, IIf(.Tipo_ppt = TPesFisJur.Item0, 1, 0)) = False Then
+                            ' The second argument is 0 (a CPF) for TPesFisJur.Item0 and 1 (a CNPJ) for
+                            ' any other type.
+                            If GerProspect.ValidaCPF_CNPJ(.CPF_ppt, IIf(.Tipo_ppt = TPesFisJur.Item0, 0, 1)) = False Then
                                 LogErros.AppendLine("CPF/CNPJ referente ao prospect [ " + MeuProspect.Prospect.Num_ppt + " - " + MeuProspect.Prospect.Nome_ppt + " (" + .CPF_ppt + ") ] inválido.")
                                 errosXML.ListaErros.Add("CPF/CNPJ referente ao prospect [ " + MeuProspect.Prospect.Num_ppt + " - " + MeuProspect.Prospect.Nome_ppt + " (" + .CPF_ppt + ") ] inválido.")
                             End If
