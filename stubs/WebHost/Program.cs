@@ -48,7 +48,7 @@ namespace UauWebHost
                 var dados = new RequestData
                 {
                     Method = request.HttpMethod,
-                    Path = request.Url.AbsolutePath,
+                    Path = Uri.UnescapeDataString(request.Url.AbsolutePath), // decoded, as xsp4 and IIS hand it to ASP.NET
                     Query = request.Url.Query.TrimStart('?'),
                     RemoteAddress = request.RemoteEndPoint.Address.ToString(),
                     LocalPort = request.LocalEndPoint.Port,
