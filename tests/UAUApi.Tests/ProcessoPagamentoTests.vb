@@ -1,0 +1,25 @@
+Imports Newtonsoft.Json.Linq
+
+<Collection("Api")>
+Public Class ProcessoPagamentoTests
+    Private ReadOnly api As ApiFixture
+
+    Public Sub New(api As ApiFixture)
+        Me.api = api
+    End Sub
+
+    ''' <summary>The open installments of a work's payment processes paid in the period, each with its value plus addition less discount.</summary>
+    <Fact>
+    Public Sub ParcelasAbertasDoPeriodoComValorAPagar()
+        api.Executar("INSERT INTO Empresas (Codigo_emp, Desc_emp) VALUES (3002, 'Tres mil e dois')")
+        api.Executar("INSERT INTO Obras (Empresa_obr, Cod_obr, Descr_obr, Status_obr) VALUES (3002, '3002', 'Torre', 0)")
+        api.Executar("INSERT INTO Pessoas (Cod_pes, Nome_pes, Tipo_pes) VALUES (3002, 'Fornecedora Alfa', 1)")
+        api.Executar("INSERT INTO Dados_Proc (Empresa_proc, Obra_Proc, Num_Proc, CodForn_Proc, TipoDoc_Proc, Contrato_Proc) VALUES (3002, '3002', 1, 3002, 1, 0)")
+        api.Executar("INSERT INTO Parc_Proc (Empresa_proc, Obra_Proc, Num_Proc, NumParc_Proc, StatusParc_proc, DtVencParc_Proc, DtPagParc_Proc, ValorParc_Proc, AcrescParc_Proc, DescParc_Proc, Conf_Proc) VALUES " &
+                     "(3002, '3002', 1, 1, 0, '2024-06-10', '2024-06-10', 1000, 50, 20, ''), (3002, '3002', 1, 2, 0, '2024-08-10', '2024-08-10', 1000, 0, 0, ''), (3002, '3002', 1, 3, 1, '2024-06-12', '2024-06-12', 500, 0, 0, '')")
+
+        Dim linhas = JArray.Parse(api.Postar("ProcessoPagamento/ConsultarProcessosPagamento", "{""empresa_obra"": ""3002|3002"", ""periodo_inicio"": ""2024-06-01"", " &
+                                             """periodo_fim"": ""2024-06-30"", ""codigo_departamento"": """"}"))(0)("MyTable").Skip(1)
+        Assert.Equal({"1 1030 Fornecedora Alfa"}, linhas.Select(Function(l) $"{l("NumParc_Proc")} {CDec(l("ValPagar"))} {l("NomeFornecedor")}"))
+    End Sub
+End Class
