@@ -1,6 +1,6 @@
 ' Tests of the SELECT that DynamicQuery (026) builds through the table class ConfigCadObrigatorio of 078:
 ' a where with several operators, a join and an aggregate, the columns a query names beside its expressions, an
-' IN over a subquery or a bit column's list, as text and parameters, and run on the stand-in.
+' IN over a subquery or a bit column's list, a LIKE on a numeric column, as text and parameters, and run on the stand-in.
 Imports Talledex.UAU.DAL
 
 
@@ -146,5 +146,16 @@ Public Class DynamicQueryTests
         Assert.Equal({"@Processo_Obrig_w0=31", "@Anexos_Obrig_w1=False", "@Anexos_Obrig_w2=True"},
                      b.Query.QueryParameters.Select(Function(p) p.Name & "=" & CStr(p.Value)).ToArray())
         Assert.Equal(2, b.RowCount)
+    End Sub
+
+    <Fact>
+    Public Sub ALikeOnANumericColumnSendsItsPatternAsText()
+        Dim e As New ConfigCadObrigatorio()
+        e.Where.Processo_Obrig.Value = 7
+        e.Where.Anexos_Obrig.Value = "2"
+        e.Where.Anexos_Obrig.Operator = WhereParameter.Operand.LikeStart
+        Assert.True(e.Query.Load())
+        Assert.Equal(1, e.RowCount)
+        Assert.Equal("Pessoas", e.Tabela_Obrig)
     End Sub
 End Class

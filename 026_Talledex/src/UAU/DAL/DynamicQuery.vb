@@ -608,6 +608,9 @@ Namespace UAU.DAL
                 p.Precision = wp.Param.Precision
                 p.NumericScale = wp.Param.NumericScale
             End If
+            ' A LIKE pattern is text, whatever the type of the column it is matched with.
+            If {WhereParameter.Operand.Like_, WhereParameter.Operand.NotLike, WhereParameter.Operand.Any_LIKE, WhereParameter.Operand.LikeStart,
+                WhereParameter.Operand.Ilike}.Contains(wp.Operator) AndAlso Not IsTextType(p.Type) Then p.Type = UAUADODB.DataTypeEnum.adVarChar
             If value IsNot Nothing AndAlso TypeOf value Is String AndAlso CStr(value).Length > p.Size Then
                 p.Size = CStr(value).Length
             End If
