@@ -22,4 +22,19 @@ Public Class ProcessoPagamentoTests
                                              """periodo_fim"": ""2024-06-30"", ""codigo_departamento"": """"}"))(0)("MyTable").Skip(1)
         Assert.Equal({"1 1030 Fornecedora Alfa"}, linhas.Select(Function(l) $"{l("NumParc_Proc")} {CDec(l("ValPagar"))} {l("NomeFornecedor")}"))
     End Sub
+
+    ''' <summary>An installment approved for emission is recorded with who approved it, and the installment is marked approved.</summary>
+    <Fact>
+    Public Sub ParcelaAprovadaRegistraQuemAprovou()
+        api.Permitir("FICHEQUEEMISSAO")
+        api.Executar("INSERT INTO Empresas (Codigo_emp, Desc_emp) VALUES (3003, 'Tres mil e tres')")
+        api.Executar("INSERT INTO Obras (Empresa_obr, Cod_obr, Descr_obr, Status_obr) VALUES (3003, '3003', 'Torre', 0)")
+        api.Executar("INSERT INTO Dados_Proc (Empresa_proc, Obra_Proc, Num_Proc, TipoDoc_Proc, Contrato_Proc) VALUES (3003, '3003', 1, 1, 0)")
+        api.Executar("INSERT INTO Parc_Proc (Empresa_proc, Obra_Proc, Num_Proc, NumParc_Proc, StatusParc_proc, DtVencParc_Proc, DtPagParc_Proc, ValorParc_Proc, AcrescParc_Proc, DescParc_Proc, Conf_Proc) VALUES (3003, '3003', 1, 1, 0, '2024-06-10', '2024-06-10', 1000, 0, 0, '')")
+
+        api.Postar("ProcessoPagamento/AprovarProcesso", "{""cod_empresa"": 3003, ""cod_obra"": ""3003"", ""numero_processo"": ""1"", ""numero_parcela"": ""1"", " &
+                   """tipo_processo"": 0, ""aprovaro_processo"": 1, ""login_usuario"": ""ANA""}")
+        Assert.Equal("ANA", api.Executar("SELECT Quem_apv FROM AprovEmissao WHERE Empresa_apv = 3003 AND Obra_apv = '3003' AND NumProc_apv = 1 AND NumParc_apv = 1"))
+        Assert.Equal(1, CInt(api.Executar("SELECT ConfEmissao_Proc FROM Parc_Proc WHERE Empresa_proc = 3003 AND NumParc_Proc = 1")))
+    End Sub
 End Class
