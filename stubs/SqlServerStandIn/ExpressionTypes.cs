@@ -50,7 +50,7 @@ namespace SqlServerStandIn
             finally { _depth--; _with = with; }
         }
 
-        private static int SelectList(List<SqlToken> q, out int end)
+        internal static int SelectList(List<SqlToken> q, out int end)
         {
             int start = 1;
             if (start < q.Count && (q[start].Is("DISTINCT") || q[start].Is("ALL"))) start++;
@@ -73,7 +73,7 @@ namespace SqlServerStandIn
         }
 
         /// <summary>The name a select item comes back under: its alias (name = x, x AS name, x name) or the column it is.</summary>
-        private static string Named(List<SqlToken> item, out string alias)
+        internal static string Named(List<SqlToken> item, out string alias)
         {
             alias = null;
             int n = item.Count;

@@ -502,17 +502,8 @@ namespace SqlServerStandIn
         {
             var query = t.GetRange(i + 3, close - i - 3);
             string alias = end > close + 1 ? t[end - 1].Text : null;
-            int items = query[1].Is("TOP") ? (query[2].IsSymbol("(") ? Close(query, 2) + 1 : 3) : 1, from = items;
-            for (int depth = 0; from < query.Count && !(depth == 0 && query[from].Is("FROM")); from++)
-                depth += query[from].IsSymbol("(") ? 1 : query[from].IsSymbol(")") ? -1 : 0;
-            var names = new HashSet<string>(StringComparer.OrdinalIgnoreCase);
-            foreach (var item in Arguments(query, items, from))
-            {
-                var last = item[item.Count - 1];
-                var before = item.Count > 1 ? item[item.Count - 2] : null;
-                if (item.Count > 2 && item[1].IsSymbol("=")) names.Add(item[0].Text);
-                else if ((last.Kind == TokenKind.Word || last.Kind == TokenKind.Name) && (before == null || before.Kind != TokenKind.Symbol || before.IsSymbol(")") || before.IsSymbol("."))) names.Add(last.Text);
-            }
+            var names = new HashSet<string>(Arguments(query, ExpressionTypes.SelectList(query, out int from), from).Select(x => ExpressionTypes.Named(x, out _)).Where(x => x != null),
+                StringComparer.OrdinalIgnoreCase);
             // The query the APPLY stands in: from its '(' or UNION/EXCEPT/INTERSECT (or its statement's first SELECT) to the next.
             Func<SqlToken, bool> compound = x => x.Is("UNION") || x.Is("EXCEPT") || x.Is("INTERSECT");
             int open = i, stop = end;
