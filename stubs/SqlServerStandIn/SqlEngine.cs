@@ -225,7 +225,7 @@ namespace SqlServerStandIn
             }
             if (first.Is("DECLARE"))
             {
-                foreach (var item in Items(s, 1, s.Count))
+                foreach (var item in SqlRewriter.Arguments(s, 1, s.Count))
                 {
                     if (item.Count == 0 || item[0].Kind != TokenKind.Variable) continue;
                     int eq = item.FindIndex(t => t.IsSymbol("="));
@@ -467,22 +467,6 @@ namespace SqlServerStandIn
         private static string SafeDeclared(SqliteDataReader reader, int i)
         {
             try { return reader.GetDataTypeName(i); } catch { return null; }
-        }
-
-        private static List<List<SqlToken>> Items(List<SqlToken> s, int from, int to)
-        {
-            var items = new List<List<SqlToken>>();
-            var cur = new List<SqlToken>();
-            int depth = 0;
-            for (int i = from; i < to; i++)
-            {
-                if (s[i].IsSymbol("(")) depth++;
-                if (s[i].IsSymbol(")")) depth--;
-                if (depth == 0 && s[i].IsSymbol(",")) { items.Add(cur); cur = new List<SqlToken>(); continue; }
-                cur.Add(s[i]);
-            }
-            items.Add(cur);
-            return items;
         }
     }
 }
