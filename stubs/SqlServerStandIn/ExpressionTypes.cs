@@ -61,7 +61,7 @@ namespace SqlServerStandIn
         }
 
         /// <summary>The first of the words at the top level of t from start on, or t.Count.</summary>
-        private static int TopLevel(List<SqlToken> t, int start, params string[] words)
+        internal static int TopLevel(List<SqlToken> t, int start, params string[] words)
         {
             for (int i = start, depth = 0; i < t.Count; i++)
             {

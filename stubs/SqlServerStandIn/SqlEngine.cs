@@ -358,15 +358,8 @@ namespace SqlServerStandIn
         /// column is declared with, and the query's rows go into it. False when the statement has no INTO.</summary>
         private bool SelectInto(List<SqlToken> s, Dictionary<string, object> vars, TokenWriter output, byte done)
         {
-            int into = -1;
-            for (int i = 1, depth = 0; i < s.Count && into < 0; i++)
-            {
-                if (s[i].IsSymbol("(")) depth++;
-                else if (s[i].IsSymbol(")")) depth--;
-                else if (depth == 0 && s[i].Is("FROM")) break;
-                else if (depth == 0 && s[i].Is("INTO")) into = i;
-            }
-            if (into < 0) return false;
+            int into = ExpressionTypes.TopLevel(s, 1, "INTO", "FROM");
+            if (into == s.Count || !s[into].Is("INTO")) return false;
             int after = into + 2;
             while (after + 1 < s.Count && s[after].IsSymbol(".")) after += 2; // dbo.Table
             var table = s.GetRange(into + 1, after - into - 1);
