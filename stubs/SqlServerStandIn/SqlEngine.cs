@@ -355,7 +355,8 @@ namespace SqlServerStandIn
         }
 
         /// <summary>SELECT ... INTO table FROM ...: the table is made with the query's columns, each of the type its source
-        /// column is declared with, and the query's rows go into it. False when the statement has no INTO.</summary>
+        /// column is declared with (an expression's: the type SQL Server gives it), and the query's rows go into it. False when
+        /// the statement has no INTO.</summary>
         private bool SelectInto(List<SqlToken> s, Dictionary<string, object> vars, TokenWriter output, byte done)
         {
             int into = ExpressionTypes.TopLevel(s, 1, "INTO", "FROM");
