@@ -479,7 +479,8 @@ namespace SqlServerStandIn
             return t;
         }
 
-        /// <summary>A query that gives one row: SELECT TOP 1, an aggregate with no GROUP BY, or a SELECT with no FROM.</summary>
+        /// <summary>A query that gives one row: SELECT TOP 1, an aggregate with no GROUP BY, or a SELECT with no FROM. A UNION whose
+        /// first member is a SELECT TOP 1 is taken for one too, and its first row stands for all of it.</summary>
         private static bool OneRow(List<SqlToken> q)
         {
             if (q.Count < 5 || !q[0].Is("SELECT")) return false;
