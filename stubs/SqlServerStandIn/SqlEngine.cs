@@ -48,6 +48,7 @@ namespace SqlServerStandIn
         private readonly SqliteConnection _db;
         private bool _noCount, _browse, _formatOnly, _dayFirst;
         private int _tranCount;
+        private bool _writing; // the transaction has taken SQLite's write lock (at its first statement other than a SELECT)
         private long _descriptor;
         private static long _nextDescriptor;
         public string LastError;
@@ -79,14 +80,15 @@ namespace SqlServerStandIn
         /// <summary>A pooled connection taken up again: what the last user left open is undone.</summary>
         public void Reset()
         {
-            if (_tranCount > 0) { Run("ROLLBACK"); _tranCount = 0; }
+            if (_tranCount > 0 && _writing) Run("ROLLBACK");
+            _tranCount = 0;
+            _writing = false;
             _noCount = _browse = _formatOnly = _dayFirst = false;
         }
 
         public void Begin(TokenWriter output)
         {
             if (_tranCount++ > 0) return;
-            Run("BEGIN IMMEDIATE");
             _descriptor = System.Threading.Interlocked.Increment(ref _nextDescriptor);
             output.EnvChangeBytes(8, BitConverter.GetBytes(_descriptor), new byte[0]);
         }
@@ -95,7 +97,8 @@ namespace SqlServerStandIn
         {
             if (_tranCount == 0) throw new SqlServerError(3902, "The COMMIT TRANSACTION request has no corresponding BEGIN TRANSACTION.");
             if (--_tranCount > 0) return;
-            Run("COMMIT");
+            if (_writing) Run("COMMIT");
+            _writing = false;
             output.EnvChangeBytes(9, new byte[0], BitConverter.GetBytes(_descriptor));
         }
 
@@ -103,7 +106,8 @@ namespace SqlServerStandIn
         {
             if (_tranCount == 0) throw new SqlServerError(3903, "The ROLLBACK TRANSACTION request has no corresponding BEGIN TRANSACTION.");
             _tranCount = 0;
-            Run("ROLLBACK");
+            if (_writing) Run("ROLLBACK");
+            _writing = false;
             output.EnvChangeBytes(10, new byte[0], BitConverter.GetBytes(_descriptor));
         }
 
@@ -246,6 +250,9 @@ namespace SqlServerStandIn
                 if (proc.Equals("sp_setapprole", StringComparison.OrdinalIgnoreCase) || proc.Equals("sp_unsetapprole", StringComparison.OrdinalIgnoreCase)) return;
                 throw new SqlServerError(2812, "Could not find stored procedure '" + name + "'.");
             }
+            // SQL Server's BEGIN TRAN takes no lock: SQLite's one write lock is taken at the transaction's first write, so
+            // another connection may write before it (a number handed out on a connection of its own).
+            if (_tranCount > 0 && !_writing && !first.Is("SELECT")) { Run("BEGIN IMMEDIATE"); _writing = true; }
             if (first.Is("SELECT") && SelectInto(s, vars, output, done)) return;
             if (first.Is("INSERT")) s = InsertColumns(s);
 
