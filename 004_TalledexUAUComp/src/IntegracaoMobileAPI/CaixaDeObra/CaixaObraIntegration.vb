@@ -496,7 +496,7 @@ Public Class CaixaObraIntegration
 
     Public Function RetornaSaldo(fornecedor As Integer, empresa As Integer, obra As String, periodoInicio As Date, periodoFim As Date) As Decimal
         Try
-            Dim saldo As Double = _Gerenciadora.RetornaSaldo(fornecedor, empresa, obra, periodoFim, periodoFim)
+            Dim saldo As Double = _Gerenciadora.RetornaSaldo(fornecedor, empresa, obra, periodoInicio, periodoFim)
 
             Return CDec(saldo)
         Catch ex As Exception
