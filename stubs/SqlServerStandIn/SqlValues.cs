@@ -310,6 +310,8 @@ namespace SqlServerStandIn
                 // Text with '/' is read as its style says: 103 day first, 101 (and no style, as the us_english default) month first.
                 DateTime x;
                 bool dayFirst = style != null && !(style is DBNull) && Convert.ToInt32(style) == 103;
+                // A number is SQL Server's datetime as days since 1900-01-01 (CAST(FLOOR(CAST(d AS FLOAT)) AS DATETIME), d's day).
+                if (v is long || v is double) return FormatDate(new DateTime(1900, 1, 1).AddDays(Convert.ToDouble(v)));
                 DateTime? d = v is string && DateTime.TryParseExact(((string)v).Trim(), dayFirst ? new[] { "d/M/yyyy", "d/M/yyyy H:mm:ss" } : new[] { "M/d/yyyy", "M/d/yyyy H:mm:ss" }, Inv, DateTimeStyles.None, out x) ? x : ParseDate(v);
                 if (d == null) return v;
                 return t == "DATE" ? FormatDate(d.Value.Date) : FormatDate(d.Value);
@@ -327,7 +329,12 @@ namespace SqlServerStandIn
             {
                 double dd;
                 if (v is long || v is double) dd = Convert.ToDouble(v);
-                else if (!double.TryParse(ToText(v).Trim(), NumberStyles.Float, Inv, out dd)) return v;
+                else if (!double.TryParse(ToText(v).Trim(), NumberStyles.Float, Inv, out dd))
+                {
+                    DateTime? date = ParseDate(v);
+                    if (date == null) return v;
+                    dd = (date.Value - new DateTime(1900, 1, 1)).TotalDays;
+                }
                 var sm = Regex.Match(t, @",\s*(\d+)");
                 if (sm.Success) dd = Math.Round(dd, int.Parse(sm.Groups[1].Value));
                 else if (t.Contains("DEC") || t.Contains("NUMERIC")) dd = Math.Round(dd);
