@@ -1,4 +1,5 @@
 Imports System.Globalization
+Imports Newtonsoft.Json.Linq
 
 <Collection("Api")>
 Public Class CaixaObraTests
@@ -21,5 +22,20 @@ Public Class CaixaObraTests
 
         Dim saldo = api.Postar("CaixaObra/ConsultaSaldoFornecedor", "{""Fornecedor"":1200,""Empresa"":1200,""Obra"":""CX1"",""InicioPeriodo"":""2024-03-01"",""TerminoPeriodo"":""2024-03-31""}")
         Assert.Equal(100.0, Double.Parse(saldo, CultureInfo.InvariantCulture))
+    End Sub
+
+    ''' <summary>The requests of a work's cash that wait for approval are grouped by their due day, whatever their time.</summary>
+    <Fact>
+    Public Sub SolicitacoesPendentesAgrupadasPeloDiaDoVencimento()
+        api.Executar("INSERT INTO Empresas (Codigo_emp, Desc_emp) VALUES (1201, 'Doze')")
+        api.Executar("INSERT INTO Obras (Empresa_obr, Cod_obr, Descr_obr) VALUES (1201, 'CX2', 'Galpao')")
+        api.Executar("INSERT INTO Pessoas (Cod_pes, Nome_pes) VALUES (1201, 'Fornecedor')")
+        api.Executar("INSERT INTO InsumosGeral (Cod_ins, Descr_ins) VALUES ('CX1201', 'Areia')")
+        For Each solicitacao In {"300,""Vencimento"":""2024-05-10T09:00:00", "80,""Vencimento"":""2024-05-10", "50,""Vencimento"":""2024-05-11"}
+            api.Postar("CaixaObra/GravarSolicitacaoCaixaObra", "{""Empresa"":1201,""Obra"":""CX2"",""Pessoa"":1201,""CodigoInsumo"":""CX1201"",""UsuarioSolicitacao"":""ROOT"",""Valor"":" & solicitacao & """}")
+        Next
+
+        Dim grupos = JArray.Parse(api.Postar("CaixaObra/ConsultarSolicitacaoCaixaObraAgrupada", "{""EmpObra"":""1201|CX2"",""DtVencimento"":""2024-05-10"",""usuarioAprovacao"":""ROOT""}"))
+        Assert.Equal({"380 2"}, grupos.Select(Function(g) $"{g.Value(Of Double)("valor")} {g("quantidade")}"))
     End Sub
 End Class
