@@ -311,9 +311,10 @@ Namespace UAU.DAL
                 End If
             Next
             ' Expressions alone (a joined description, a computed value) come after the table's own columns; a query that
-            ' names its columns (a column, a "*" of its own, DISTINCT, an aggregate or a grouping) gets only those.
+            ' names its columns (a column, a "*" of its own, DISTINCT, an aggregate or a grouping) gets only those; another
+            ' table's "*" (Patrimonio.* beside the fill-ups) is an expression alone.
             Dim ownColumns As Boolean = _distinct OrElse _groupBy.Count > 0 OrElse columns.Count > _resultColumns.Count OrElse _resultColumns.Count > _expressions OrElse
-                _resultColumns.Exists(Function(c) c.Value.Trim().EndsWith("*") OrElse
+                _resultColumns.Exists(Function(c) RegularExpressions.Regex.IsMatch(c.Value, "(^|,)\s*(\[?" & RegularExpressions.Regex.Escape(_entity.QuerySource) & "\]?\.)?\*\s*(,|$)", RegularExpressions.RegexOptions.IgnoreCase) OrElse
                     RegularExpressions.Regex.IsMatch(c.Value, "^\s*DISTINCT\b|\b(SUM|COUNT|MAX|MIN|AVG)\s*\(", RegularExpressions.RegexOptions.IgnoreCase))
             If columns.Count = 0 OrElse Not ownColumns Then
                 columns.Insert(0, If(HasJoins, TableRef() & ".*", "*"))
