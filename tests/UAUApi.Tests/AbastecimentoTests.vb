@@ -1,0 +1,26 @@
+<Collection("Api")>
+Public Class AbastecimentoTests
+    Private ReadOnly api As ApiFixture
+
+    Public Sub New(api As ApiFixture)
+        Me.api = api
+    End Sub
+
+    ''' <summary>An equipment's next fill-up saved without an initial odometer starts from the last one's final odometer.</summary>
+    <Fact>
+    Public Sub AbastecimentoSemHodometroInicialParteDoFinalDoAnterior()
+        api.Executar("INSERT INTO Empresas (Codigo_emp, Desc_emp) VALUES (1300, 'Treze')")
+        api.Executar("INSERT INTO Obras (Empresa_obr, Cod_obr, Descr_obr) VALUES (1300, 'AB1', 'Patio')")
+        api.Executar("INSERT INTO Pessoas (Cod_pes, Nome_pes) VALUES (1300, 'Operador'), (1301, 'Posto')")
+        api.Executar("INSERT INTO Patrimonio (Num_Pat, Empresa_Pat, Obra_Pat) VALUES (1300, 1300, 'AB1')")
+        api.Executar("INSERT INTO Equipamento (NumPat_Equ, TipoControle_Equ) VALUES (1300, 0)")
+        api.Executar("INSERT INTO TipoCombustivel (Codigo_TComb, Descricao_TComb) VALUES ('T1300', 'Diesel')")
+        For Each final In {"120", "300"}
+            api.Postar("Abastecimento/GravarAbastecimento", "{""info_abastecimento"":{""NumPatEqu_Abas"":1300,""EmpObr_Abas"":1300,""CodObr_Abas"":""AB1""," &
+                """HodometroFinal_Abas"":" & final & ",""Qtde_Abas"":40,""ValorUnt_Abas"":6.2,""CodOperador_Abas"":1300,""CodForn_Abas"":1301," &
+                """DataCad_Abas"":""2024-03-01"",""DataAlt_Abas"":""2024-03-01"",""UsrCad_Abas"":""ROOT"",""CodTComb_Abas"":""T1300""}}")
+        Next
+
+        Assert.Equal(120.0, CDbl(api.Executar("SELECT HodometroInicial_Abas FROM Abastecimento WHERE NumPatEqu_Abas = 1300 AND NumSeq_Abas = 2")))
+    End Sub
+End Class
