@@ -29,11 +29,13 @@ Public Class GerDiarioEquipamento
                 If Not periodoDe = CDate(Nothing) AndAlso Not periodoAte = CDate(Nothing) Then
                     .Where.DataSaida_DiaEqu.Operator = DAL.WhereParameter.Operand.Ge
                     .Where.DataSaida_DiaEqu.Value = periodoDe
-                    .Where.DataSaida_DiaEqu.Operator = DAL.WhereParameter.Operand.Le
-                    ' The upper bound is moved one day forward so entries later on the last
-                    ' day still count. For example, periodoAte on the 10th gives a bound of
-                    ' the 11th at 00:00.
-                    .Where.DataSaida_DiaEqu.Value = periodoAte.AddDays(1)
+                    With .Where.TearOff.DataSaida_DiaEqu
+                        .Operator = DAL.WhereParameter.Operand.Le
+                        ' The upper bound is moved one day forward so entries later on the last
+                        ' day still count. For example, periodoAte on the 10th gives a bound of
+                        ' the 11th at 00:00.
+                        .Value = periodoAte.AddDays(1)
+                    End With
                 End If
 
                 ' -1 means any operator.
