@@ -533,6 +533,8 @@ Namespace UAU.DAL
                     Return "(" & column & " <> " & ValueText(wp, wp.Value, params) & " OR " & column & " IS NOT NULL)"
                 Case WhereParameter.Operand.NullOrEmpty
                     Return "(" & column & " IS NULL OR " & column & " = '')"
+                Case WhereParameter.Operand.EqualExpression
+                    Return column & " = " & CStr(wp.Value)
             End Select
             If wp.UseParameter AndAlso (wp.Value Is Nothing OrElse TypeOf wp.Value Is DBNull) Then
                 If wp.Operator = WhereParameter.Operand.Equal Then Return column & " IS NULL"

@@ -148,8 +148,9 @@ Namespace UAU.DAL
             Diferente_or_IS_NOT_NULL = 21
             ' The column is NULL or empty text.
             NullOrEmpty = 22
+            ' "= value", the value being SQL text that goes in as written (a quoted literal).
+            EqualExpression = 23
             ' More names of the operators above; with no value, Equal and NotEqual test for NULL.
-            EqualExpression = 1
             IsTrue = 1
             Equal_IsNull = 1
             Equal_Null = 1
