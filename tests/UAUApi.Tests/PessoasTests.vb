@@ -23,6 +23,8 @@ Public Class PessoasTests
     <Fact>
     Public Sub PessoaFisicaGravadaRecebeCodigoNovoComSeusDados()
         api.Executar("INSERT INTO Usuarios (Login_usr, Nome_usr) VALUES ('CADPES', 'Cadastro')")
+        ' The next code is the highest one plus one: with no person at all there is none.
+        api.Executar("INSERT INTO Pessoas (Cod_pes, Nome_pes) VALUES (604, 'Davi Mota')")
         Dim corpo = "{""info_pes"":{""cod_pes"":0,""nome_pes"":""Elisa Rocha"",""tipo_pes"":0,""cpf_pes"":""86288366757"",""status_pes"":1," &
             """dtnasc_pes"":""1992-03-04"",""dtcad_pes"":""2024-01-10"",""usrcad_pes"":""CADPES"",""atinat_pes"":0," &
             """cadastradoprefeituragyn_pes"":false,""habilitadoriscosacado_pes"":false},""info_pesfis"":{""cod_pf"":0,""sexo_pf"":1,""estciv_pf"":0}}"
