@@ -337,11 +337,10 @@ namespace SqlServerStandIn
                         if (identityColumns.Contains(i)) decl = "NUMERIC(38,0)";
                         else if (decl == "DECIMAL" || decl == "NUMERIC" || decl == "DECIMAL_REAL" || decl == "NUMERIC_REAL") decl = FullDeclared(reader, i) ?? decl;
                         else if (decl == "TEXT" && SqlValues.LooksLikeDates(rows.Select(r => r[index])) && FullDeclared(reader, i) == null) decl = null;
-                        // Other text that reads as dates, from an expression or a view's UNION (no declared type): typed as SQL Server types it.
-                        else if (decl == "TEXT" && (first.Is("SELECT") || first.Is("WITH")) && rows.All(r => r[index] is DBNull || SqlValues.ParseDate(r[index]) != null) && FullDeclared(reader, i) == null)
-                            try { decl = (types ?? (types = Types(vars))).Column(s, i, reader.GetName(i)) ?? decl; } catch (Exception) { }
-                        // A computed integer column (SQLite names its values' type): ISNULL of two tinyint columns is a tinyint.
-                        else if (decl == "INTEGER" && (first.Is("SELECT") || first.Is("WITH")) && FullDeclared(reader, i) == null)
+                        // Other text that reads as dates, from an expression or a view's UNION (no declared type), and a computed integer
+                        // column (SQLite names its values' type; ISNULL of two tinyint columns is a tinyint): typed as SQL Server types it.
+                        else if ((decl == "INTEGER" || decl == "TEXT" && rows.All(r => r[index] is DBNull || SqlValues.ParseDate(r[index]) != null))
+                                 && (first.Is("SELECT") || first.Is("WITH")) && FullDeclared(reader, i) == null)
                             try { decl = (types ?? (types = Types(vars))).Column(s, i, reader.GetName(i)) ?? decl; } catch (Exception) { }
                         columns.Add(SqlValues.ColumnFor(reader.GetName(i), decl, rows.Select(r => r[index])));
                     }
