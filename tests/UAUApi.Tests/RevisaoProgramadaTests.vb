@@ -14,7 +14,7 @@ Public Class RevisaoProgramadaTests
     Public Sub RevisaoAprovadaGeraManutencaoComSeusItens()
         For Each comando In {
             "INSERT INTO InsumosGeral (Cod_ins, Descr_ins) VALUES ('OL3001', 'Oleo 15W40'), ('LP3001', 'Lavagem')",
-            "INSERT INTO Unidade (Cod_Un, Descricao_Un) SELECT 'L', 'Litro' WHERE NOT EXISTS (SELECT 1 FROM Unidade WHERE Cod_Un = 'L')",
+            "INSERT INTO Unidade (Cod_Un, Descricao_Un) VALUES ('L', 'Litro')",
             "INSERT INTO SubGrupoPatrimonio (Codigo_SubGrPat, Descricao_SubGrPat) VALUES (3001, 'Caminhoes')",
             "INSERT INTO RevisaoGeral (Codigo_RevGer, Descricao_RevGer, FreqUtilizacao_RevGer, AntUtilizacao_RevGer) VALUES (3001, 'Troca de oleo', 250, 10)",
             "INSERT INTO Patrimonio (Num_Pat, Empresa_Pat, Obra_Pat, CodIns_Pat, CodPat_Pat, Status_Pat) VALUES (3001, 3001, '3001', 'OL3001', 'CAM-1', 0)",
