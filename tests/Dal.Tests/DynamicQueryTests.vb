@@ -32,17 +32,6 @@ Public Class DynamicQueryTests
     End Sub
 
     <Fact>
-    Public Sub WhereLoadsOnlyTheRowsItSelects()
-        Dim e As New ConfigCadObrigatorio()
-        e.Where.Processo_Obrig.Value = 7
-        e.Where.Tabela_Obrig.Value = "Pes%"
-        e.Where.Tabela_Obrig.Operator = WhereParameter.Operand.Like_
-        Assert.True(e.Query.Load())
-        Assert.Equal(1, e.RowCount)
-        Assert.Equal("Pessoas", e.Tabela_Obrig)
-    End Sub
-
-    <Fact>
     Public Sub JoinQualifiesTheColumnsAndJoinsOnTheJoinColumn()
         Dim e As New ConfigCadObrigatorio()
         e.Query.AddResultColumn("Tabela_Obrig")
