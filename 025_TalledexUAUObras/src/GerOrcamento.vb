@@ -7,7 +7,7 @@ Imports System.Collections.Specialized
 ''' Budget manager: approval and physical-control checks of a budget and the removal of a budget
 ''' management snapshot (an ABC curve with its items).
 ''' </summary>
-Public Class GerOrcamento
+Partial Public Class GerOrcamento
 
     ''' <summary>
     ''' Kind of a budget sheet line: an item (a grouping line) or a service; ambos takes both.
