@@ -198,7 +198,12 @@ namespace SqlServerStandIn
         private SqliteCommand Command(List<SqlToken> statement, Dictionary<string, object> vars)
         {
             var cmd = _db.CreateCommand();
-            cmd.CommandText = SqlRewriter.Rewrite(statement, name => { object v; return vars.TryGetValue(name, out v) ? v : null; }, _dayFirst);
+            Func<string, object> variable = name => { object v; return vars.TryGetValue(name, out v) ? v : null; };
+            cmd.CommandText = SqlRewriter.Rewrite(statement, variable, _dayFirst);
+            // An APPLY whose subquery reads the tables before it (SQLite's joins may not) is rewritten as one that does.
+            if (statement.Any(t => t.Is("APPLY")))
+                try { cmd.Prepare(); }
+                catch (SqliteException e) when (e.Message.StartsWith("SQLite Error 1: 'no such column")) { cmd.CommandText = SqlRewriter.Rewrite(statement, variable, _dayFirst, q => Columns(q, vars)); }
             foreach (var name in statement.Where(t => t.Kind == TokenKind.Variable).Select(t => t.Text).Distinct(StringComparer.OrdinalIgnoreCase))
             {
                 object v;
@@ -207,6 +212,35 @@ namespace SqlServerStandIn
                     if (!cmd.Parameters.Contains(variant)) cmd.Parameters.AddWithValue(variant, SqlValues.ToSqlite(v));
             }
             return cmd;
+        }
+
+        /// <summary>The names of a query's columns; each column of a table it reads that no table of its own holds (a correlated
+        /// subquery's) is taken for NULL.</summary>
+        private List<string> Columns(List<SqlToken> query, Dictionary<string, object> vars)
+        {
+            var q = SqlRewriter.Tokenize("SELECT TOP 0 * FROM (").Concat(query).Concat(SqlRewriter.Tokenize(") AS __q")).ToList();
+            for (int tries = 0; tries < 100; tries++)
+                try
+                {
+                    using (var cmd = Command(q, vars))
+                    using (var reader = cmd.ExecuteReader())
+                        return Enumerable.Range(0, reader.FieldCount).Select(reader.GetName).ToList();
+                }
+                catch (SqliteException e) when (e.Message.StartsWith("SQLite Error 1: 'no such column: "))
+                {
+                    var name = e.Message.Substring(33).TrimEnd('.', '\'').Split('.');
+                    bool found = false;
+                    for (int i = 0; i < q.Count; i++)
+                        if (q[i].Text.Equals(name[name.Length - 1], StringComparison.OrdinalIgnoreCase) && (i == 0 || !q[i - 1].IsSymbol(".") ? name.Length == 1 && !(i + 1 < q.Count && q[i + 1].IsSymbol("."))
+                            : name.Length == 2 && q[i - 2].Text.Equals(name[0], StringComparison.OrdinalIgnoreCase)))
+                        {
+                            if (name.Length == 2) { q.RemoveRange(i - 2, 2); i -= 2; }
+                            q[i] = new SqlToken(TokenKind.Word, "NULL");
+                            found = true;
+                        }
+                    if (!found) break;
+                }
+            return new List<string>();
         }
 
         private void Execute(List<SqlToken> s, Dictionary<string, object> vars, TokenWriter output, byte done)

@@ -167,7 +167,7 @@ namespace SqlServerStandIn
         }
 
         /// <summary>Rewrites one T-SQL statement into SQLite's dialect.</summary>
-        public static string Rewrite(List<SqlToken> input, Func<string, object> variable, bool dayFirst)
+        public static string Rewrite(List<SqlToken> input, Func<string, object> variable, bool dayFirst, Func<List<SqlToken>, List<string>> columns = null)
         {
             var tokens = Normalize(TableFunctions.Expand(input));
             for (int i = 0; i < tokens.Count; i++)
@@ -214,7 +214,7 @@ namespace SqlServerStandIn
             }
             tokens = DeleteJoin(tokens);
             tokens = UpdateJoin(tokens);
-            tokens = Apply(tokens);
+            tokens = Apply(tokens, columns);
             tokens = NestedJoins(tokens);
             tokens = EqualsAliases(tokens);
             tokens = ForXml(tokens);
@@ -456,8 +456,10 @@ namespace SqlServerStandIn
 
         /// <summary>CROSS APPLY / OUTER APPLY (subquery) alias, over a subquery that doesn't refer to the tables before it: an inner or
         /// left join of it on every row. An OUTER APPLY of a subquery that gives one row may refer to them (SQLite's joins may not):
-        /// it goes, and each of its columns that the query reads becomes the subquery itself, correlated, selecting that column.</summary>
-        private static List<SqlToken> Apply(List<SqlToken> t)
+        /// it goes, and each of its columns that the query reads becomes the subquery itself, correlated, selecting that column.
+        /// Given columns (which names the columns of a query), any other APPLY may refer to them: it joins one row per row of its subquery,
+        /// numbered by json_each, and each of its columns becomes the subquery's row of that number.</summary>
+        private static List<SqlToken> Apply(List<SqlToken> t, Func<List<SqlToken>, List<string>> columns)
         {
             for (int i = 0; i + 2 < t.Count; i++)
             {
@@ -465,9 +467,10 @@ namespace SqlServerStandIn
                 int close = Close(t, i + 2), at = close + 1;
                 if (at < t.Count && t[at].Is("AS")) at++;
                 if (at < t.Count && (t[at].Kind == TokenKind.Word || t[at].Kind == TokenKind.Name)) at++;
-                if (t[i].Is("OUTER") && OneRow(t.GetRange(i + 3, close - i - 3)))
+                bool one = t[i].Is("OUTER") && OneRow(t.GetRange(i + 3, close - i - 3));
+                if (one || columns != null)
                 {
-                    t = ApplyColumns(t, i, close, at);
+                    t = ApplyColumns(t, i, close, at, one ? null : columns);
                     i--;
                     continue;
                 }
@@ -497,14 +500,24 @@ namespace SqlServerStandIn
             return aggregate || !from;
         }
 
-        /// <summary>The OUTER APPLY at i (its subquery closed at close, its alias just before end) taken out of t; in the query it stands
-        /// in, alias.column, and a column of the subquery named alone outside other subqueries, become (SELECT column FROM (subquery)).</summary>
-        private static List<SqlToken> ApplyColumns(List<SqlToken> t, int i, int close, int end)
+        /// <summary>The APPLY at i (its subquery closed at close, its alias just before end) taken out of t; in the query it stands
+        /// in, alias.column, and a column of the subquery named alone outside other subqueries, become (SELECT column FROM (subquery)).
+        /// Given columns, the APPLY becomes a join of json_each over as many elements as the subquery has rows, named by its alias,
+        /// column the subquery's row of that element's key, and alias.* each of the columns that columns names.</summary>
+        private static List<SqlToken> ApplyColumns(List<SqlToken> t, int i, int close, int end, Func<List<SqlToken>, List<string>> columns)
         {
+            bool rows = columns != null;
             var query = t.GetRange(i + 3, close - i - 3);
             string alias = end > close + 1 ? t[end - 1].Text : null;
-            var names = new HashSet<string>(Arguments(query, ExpressionTypes.SelectList(query, out int from), from).Select(x => ExpressionTypes.Named(x, out _)).Where(x => x != null),
-                StringComparer.OrdinalIgnoreCase);
+            var rowTokens = Tokenize("JOIN json_each((SELECT json_group_array(0) FROM (");
+            rowTokens.AddRange(query);
+            rowTokens.AddRange(Tokenize(")))"));
+            rowTokens.AddRange(t.GetRange(close + 1, end - close - 1));
+            rowTokens.AddRange(Tokenize("ON 1 = 1"));
+            if (t[i].Is("OUTER")) rowTokens.Insert(0, new SqlToken(TokenKind.Word, "LEFT"));
+            var items = Arguments(query, ExpressionTypes.SelectList(query, out int from), from);
+            var all = rows && items.Any(x => x.Count > 0 && x[x.Count - 1].IsSymbol("*")) ? columns(query) : items.Select(x => ExpressionTypes.Named(x, out _)).Where(x => x != null).ToList();
+            var names = new HashSet<string>(all, StringComparer.OrdinalIgnoreCase);
             // The query the APPLY stands in: from its '(' or UNION/EXCEPT/INTERSECT (or its statement's first SELECT) to the next.
             Func<SqlToken, bool> compound = x => x.Is("UNION") || x.Is("EXCEPT") || x.Is("INTERSECT");
             int open = i, stop = end;
@@ -524,7 +537,7 @@ namespace SqlServerStandIn
             bool list = false; // in the select list of that query
             for (int k = 0; k < t.Count; k++)
             {
-                if (k == i) { k = end - 1; continue; }
+                if (k == i) { if (rows) r.AddRange(rowTokens); k = end - 1; continue; }
                 if (t[k].IsSymbol("(")) parentheses.Push(k);
                 else if (t[k].IsSymbol(")") && parentheses.Count > 0) parentheses.Pop();
                 bool inside = k > open && k < stop, level = inside && !parentheses.Any(p => p > open), word = t[k].Kind == TokenKind.Word || t[k].Kind == TokenKind.Name;
@@ -543,13 +556,19 @@ namespace SqlServerStandIn
                 // A select-list item that is the column alone keeps its name.
                 bool item = level && list && (r[r.Count - 1].IsSymbol(",") || r[r.Count - 1].Is("SELECT") || r[r.Count - 1].Is("DISTINCT"))
                     && (k + 1 == t.Count || t[k + 1].IsSymbol(",") || t[k + 1].Is("FROM"));
-                r.AddRange(Tokenize("(SELECT"));
-                r.Add(new SqlToken(TokenKind.Name, column));
-                r.AddRange(Tokenize("FROM ("));
-                r.AddRange(query);
-                r.Add(Sym(")"));
-                r.Add(Sym(")"));
-                if (item) r.AddRange(new[] { new SqlToken(TokenKind.Word, "AS"), new SqlToken(TokenKind.Name, column) });
+                var each = column == "*" ? all : new List<string> { column };
+                for (int n = 0; n < each.Count; n++)
+                {
+                    if (n > 0) r.Add(Sym(","));
+                    r.AddRange(Tokenize("(SELECT"));
+                    r.Add(new SqlToken(TokenKind.Name, each[n]));
+                    r.AddRange(Tokenize(rows ? "FROM (SELECT *, row_number() OVER () AS __n FROM (" : "FROM ("));
+                    r.AddRange(query);
+                    r.Add(Sym(")"));
+                    if (rows) { r.AddRange(Tokenize(") WHERE __n =")); r.Add(new SqlToken(TokenKind.Name, alias)); r.AddRange(Tokenize(".key + 1")); }
+                    r.Add(Sym(")"));
+                    if (item) r.AddRange(new[] { new SqlToken(TokenKind.Word, "AS"), new SqlToken(TokenKind.Name, each[n]) });
+                }
             }
             return r;
         }
