@@ -471,7 +471,7 @@ namespace SqlServerStandIn
                 if (one || columns != null)
                 {
                     t = ApplyColumns(t, i, close, at, one ? null : columns);
-                    i--;
+                    i = -1; // its columns may stand before it, with the APPLYs their subquery holds
                     continue;
                 }
                 t = new List<SqlToken>(t);
@@ -543,12 +543,17 @@ namespace SqlServerStandIn
                 bool inside = k > open && k < stop, level = inside && !parentheses.Any(p => p > open), word = t[k].Kind == TokenKind.Word || t[k].Kind == TokenKind.Name;
                 if (level && (t[k].Is("SELECT") || t[k].Is("FROM") || t[k].Is("WHERE") || t[k].Is("GROUP") || t[k].Is("ORDER"))) list = t[k].Is("SELECT");
                 string column = null;
-                if (inside && alias != null && word && t[k].Text.Equals(alias, StringComparison.OrdinalIgnoreCase) && k + 2 < t.Count && t[k + 1].IsSymbol(".") && !t[k - 1].IsSymbol("."))
+                // A derived table beside the APPLY sees none of it; a subquery around k that names a table or alias as the APPLY's alias,
+                // or reads a table its subquery reads, has its own column.
+                var nested = parentheses.Where(p => p > open && t[p + 1].Is("SELECT")).ToList();
+                bool beside = nested.Count > 0 && (t[nested.Min() - 1].Is("FROM") || t[nested.Min() - 1].Is("JOIN"));
+                if (inside && alias != null && word && t[k].Text.Equals(alias, StringComparison.OrdinalIgnoreCase) && k + 2 < t.Count && t[k + 1].IsSymbol(".") && !t[k - 1].IsSymbol(".") && !beside
+                    && !nested.Any(p => Enumerable.Range(p, Close(t, p) - p).Any(j => t[j].Text.Equals(alias, StringComparison.OrdinalIgnoreCase) && !t[j + 1].IsSymbol(".") && !t[j - 1].IsSymbol("."))))
                 {
                     column = t[k + 2].Text;
                     k += 2;
                 }
-                else if (inside && word && names.Contains(t[k].Text) && !parentheses.Any(p => p > open && t[p + 1].Is("SELECT"))
+                else if (inside && word && names.Contains(t[k].Text) && !beside && !nested.Any(p => Sources(t, p, Close(t, p)).Overlaps(Sources(query, 0, query.Count)))
                          && ((t[k - 1].Kind == TokenKind.Symbol && !t[k - 1].IsSymbol(")") && !t[k - 1].IsSymbol(".")) || (IsClauseWord(t[k - 1]) && !t[k - 1].Is("AS")))
                          && !(k + 1 < t.Count && (t[k + 1].IsSymbol(".") || t[k + 1].IsSymbol("("))))
                     column = t[k].Text;
@@ -571,6 +576,12 @@ namespace SqlServerStandIn
                 }
             }
             return r;
+        }
+
+        /// <summary>The tables that FROM and JOIN name in t from from to to.</summary>
+        private static HashSet<string> Sources(List<SqlToken> t, int from, int to)
+        {
+            return new HashSet<string>(Enumerable.Range(from, to - from).Where(j => (t[j].Is("FROM") || t[j].Is("JOIN")) && j + 1 < to).Select(j => t[j + 1].Text), StringComparer.OrdinalIgnoreCase);
         }
 
         /// <summary>(SELECT items FROM ... FOR XML PATH('x')) (T-SQL's way of joining rows into one text): each row's items as FOR XML
@@ -882,7 +893,7 @@ namespace SqlServerStandIn
             {
                 case "SELECT": case "FROM": case "WHERE": case "AND": case "OR": case "AS": case "THEN": case "ELSE": case "WHEN":
                 case "CASE": case "END": case "ON": case "SET": case "VALUES": case "LIKE": case "IN": case "NOT": case "IS":
-                case "ORDER": case "GROUP": case "BY": case "HAVING": case "RETURN": case "PRINT":
+                case "ORDER": case "GROUP": case "BY": case "HAVING": case "RETURN": case "PRINT": case "DISTINCT":
                     return true;
             }
             return false;
