@@ -899,7 +899,7 @@ namespace SqlServerStandIn
             return false;
         }
 
-        /// <summary>CREATE TABLE: IDENTITY columns become INTEGER PRIMARY KEY AUTOINCREMENT, text columns compare without case,
+        /// <summary>CREATE TABLE: IDENTITY columns become INTEGER PRIMARY KEY AUTOINCREMENT (beside a key of other columns, a trigger fills them), text columns compare without case,
         /// and what SQLite doesn't know (CLUSTERED, ON [PRIMARY], WITH (...) options) goes.</summary>
         private static List<SqlToken> CreateTable(List<SqlToken> t)
         {
@@ -907,7 +907,7 @@ namespace SqlServerStandIn
             if (open < 0) return t;
             int close = Close(t, open);
             var parts = Arguments(t, open + 1, close);
-            string identity = null;
+            string identity = null, filled = null;
             foreach (var p in parts)
                 if (p.Count > 1 && p[1].Kind == TokenKind.Name) p[1] = new SqlToken(TokenKind.Word, p[1].Text); // [int], [varchar](60)
             foreach (var p in parts)
@@ -916,8 +916,9 @@ namespace SqlServerStandIn
                 if (at < 0) continue;
                 int end = at + 1 < p.Count && p[at + 1].IsSymbol("(") ? Close(p, at + 1) : at;
                 p.RemoveRange(at, end - at + 1);
-                bool composite = parts.Any(q => q != p && IsTableKey(q) && KeyColumns(q).Count > 1);
-                if (composite) continue;
+                // Not the table's one key column: SQLite's INTEGER PRIMARY KEY can't be it, so the column takes the row's rowid when
+                // an insert gives it none, which last_insert_rowid() (SCOPE_IDENTITY, @@IDENTITY) answers.
+                if (parts.Any(q => q != p && IsTableKey(q) && (KeyColumns(q).Count > 1 || !KeyColumns(q).Contains(p[0].Text, StringComparer.OrdinalIgnoreCase)))) { filled = p[0].Text; continue; }
                 identity = p[0].Text;
                 var rest = p.Skip(1).SkipWhile(x => x.Kind == TokenKind.Word && !x.Is("NOT") && !x.Is("NULL") && !x.Is("PRIMARY") && !x.Is("DEFAULT") && !x.Is("CONSTRAINT")).ToList();
                 if (rest.Count > 0 && rest[0].IsSymbol("(")) rest.RemoveRange(0, Close(rest, 0) + 1);
@@ -961,6 +962,8 @@ namespace SqlServerStandIn
                 r.AddRange(kept[i]);
             }
             r.Add(Sym(")"));
+            if (filled != null)
+                r.AddRange(Tokenize(string.Format("; CREATE TRIGGER [{0}_identity] AFTER INSERT ON [{0}] WHEN NEW.[{1}] IS NULL BEGIN UPDATE [{0}] SET [{1}] = NEW.rowid WHERE rowid = NEW.rowid; END", t[open - 1].Text, filled)));
             return r;
         }
 
