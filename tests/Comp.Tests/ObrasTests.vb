@@ -1,6 +1,6 @@
 ' The template structure of the works groups (025 GerParametrizacoesGrupo) on the stand-in: each service
 ' row takes the number the database gives it, and its materials are tied to that number, whether saved one
-' insert at a time or queued in one batch.
+' insert at a time or queued in one batch. A budget service's follow-up counts as outside its period by month.
 Imports Talledex.UAU.Repositorio
 
 <Collection("Banco")>
@@ -48,5 +48,14 @@ Public Class ObrasTests
             grupos.ExecutarComando()
         End Using
         Assert.Equal({"IT01 T01 6", "IT02 T02 6"}, MateriaisLigados(6))
+    End Sub
+
+    <Fact>
+    Public Sub AcompanhamentoDoServicoSoFicaForaDoPeriodoEmOutroMes()
+        _banco.Executar("INSERT INTO PlanilhaAcServico (Empresa_pas, Obra_pas, NumOrca_pas, Serv_pas, Item_pas, Periodo_pas, Num_pas, Qtde_pas) " &
+                        "VALUES (1, 'OB01', 1, 'S01', '01.01', '2026-03-01', 1, 5)")
+        Dim orcamento As New Talledex.UAU.Obras.GerOrcamento
+        Assert.False(orcamento.VerificarAcompForaPeriodo(1, "OB01", 1, "S01", "01.01", #1/15/2026#, #3/10/2026#))
+        Assert.True(orcamento.VerificarAcompForaPeriodo(1, "OB01", 1, "S01", "01.01", "", #2/28/2026#))
     End Sub
 End Class
