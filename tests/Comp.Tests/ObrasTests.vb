@@ -1,6 +1,8 @@
 ' The template structure of the works groups (025 GerParametrizacoesGrupo) on the stand-in: each service
 ' row takes the number the database gives it, and its materials are tied to that number, whether saved one
-' insert at a time or queued in one batch. A budget service's follow-up counts as outside its period by month.
+' insert at a time or queued in one batch. An input put in a budget composition (025 GerOrcamento) takes
+' what the caller leaves out from the input's register, and its unit goes into the budget. A budget service's
+' follow-up counts as outside its period by month.
 Imports Talledex.UAU.Repositorio
 
 <Collection("Banco")>
@@ -57,5 +59,21 @@ Public Class ObrasTests
         Dim orcamento As New Talledex.UAU.Obras.GerOrcamento
         Assert.False(orcamento.VerificarAcompForaPeriodo(1, "OB01", 1, "S01", "01.01", #1/15/2026#, #3/10/2026#))
         Assert.True(orcamento.VerificarAcompForaPeriodo(1, "OB01", 1, "S01", "01.01", "", #2/28/2026#))
+    End Sub
+
+    <Fact>
+    Public Sub InsumoPostoNaComposicaoDoOrcamentoLevaPrecoEUnidadeDoCadastro()
+        _banco.Executar("INSERT INTO InsumosGeral (Cod_ins, Descr_ins, Unid_ins, Preco_ins, Tipo_ins, Encargo_ins, AtInat_ins) VALUES ('INSO1', 'Areia', 'm3', 12.5, 3, 0, 0);
+                         INSERT INTO Planilha (Empresa_pla, Obra_pla, NumOrca_pla, Serv_pla, Item_pla, CivilPes_pla) VALUES (1, 'OB01', 7, 'COMPO1', '01', 1)")
+        Dim orcamento As New Talledex.UAU.Obras.GerOrcamento
+        orcamento.PrepararCInsOrcaParaInserir(1, "OB01", 7, "INSO1", "COMPO1", 2, Nothing, Nothing, Nothing)
+        orcamento.InserirCInsOrca()
+        orcamento.InserirInsumoOrca()
+
+        Dim gravado As New DataTable
+        Using adaptador As New SqlClient.SqlDataAdapter("SELECT Coef_cio, Preco_cio, Tipo_cio, CivilPes_cio, CodUn_InsO FROM CInsOrca INNER JOIN InsumoOrca ON CodIns_InsO = Ins_cio AND CodOrc_InsO = NumOrca_cio WHERE Comp_cio = 'COMPO1'", _banco.Conexao)
+            adaptador.Fill(gravado)
+        End Using
+        Assert.Equal("2.0000000000 12.5000000000 3 1 m3", String.Join(" ", gravado.Rows.Cast(Of DataRow)().Single().ItemArray.Select(Function(v) Convert.ToString(v, Globalization.CultureInfo.InvariantCulture))))
     End Sub
 End Class
