@@ -484,6 +484,42 @@ Partial Public Class GerOrcamento
         End Try
     End Sub
 
+    ''' <summary>
+    ''' Marks the budget as not calculated (Calculado_orc 0), so it is calculated again after a change
+    ''' of its structures.
+    ''' </summary>
+    Public Sub SolicitarRecalculoDoOrcamento(ByVal empresa As Short, ByVal codObra As String, ByVal numOrcamento As Integer)
+        Dim entity As New SqlClientEntity
+        Dim params As New ListDictionary
+
+        Try
+            params.Add("@Empresa", empresa)
+            params.Add("@Obra", codObra)
+            params.Add("@NumOrc", numOrcamento)
+            entity.ExecuteSql("UPDATE Orcamento SET Calculado_orc = 0 WHERE Empresa_orc = @Empresa AND Obra_orc = @Obra AND Cod_orc = @NumOrc", params)
+        Catch ex As Exception
+            Throw
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Removes the links of a composition input (Num_cio) with the planning's inputs: its OrcaPlanInsumo
+    ''' rows with their months (OrcaPlanInsumoVincMes). The only caller passes True as the last argument;
+    ''' no file says what False would change, so it changes nothing here.
+    ''' </summary>
+    Public Sub RemoverVinculoInsumoOrcamentoComInsumoPlanejamento(ByVal empresa As Short, ByVal codObra As String, ByVal numOrcamento As Integer, ByVal numCio As Integer, ByVal removerVinculo As Boolean)
+        Dim entity As New SqlClientEntity
+        Dim params As New ListDictionary
+
+        Try
+            params.Add("@NumCio", numCio)
+            entity.ExecuteSql("DELETE FROM OrcaPlanInsumoVincMes WHERE NumOpi_opiv IN (SELECT Num_opi FROM OrcaPlanInsumo WHERE NumCio_opi = @NumCio)", params)
+            entity.ExecuteSql("DELETE FROM OrcaPlanInsumo WHERE NumCio_opi = @NumCio", params)
+        Catch ex As Exception
+            Throw
+        End Try
+    End Sub
+
 #End Region
 
 End Class

@@ -367,4 +367,41 @@ Partial Public Class GerOrcamento
         End Try
     End Function
 
+    ''' <summary>What BuscaValoresEstruturaCronograma sums over a structure's schedule.</summary>
+    Public Enum EnEstrutCronog
+        ''' <summary>The quantity distributed (Qtde_eoc).</summary>
+        QuantidadeDistribuida
+    End Enum
+
+    ''' <summary>
+    ''' The quantity distributed in the schedule of one structure (sequence) of a service of an item
+    ''' (EstruturaOrcaCronograma), in the period given or, when it is empty, in every period.
+    ''' </summary>
+    Public Function BuscaValoresEstruturaCronograma(ByVal valor As EnEstrutCronog, ByVal empresa As Integer, ByVal codObra As String, ByVal numOrcamento As Integer, ByVal servico As String, ByVal item As String, ByVal sequencia As String, ByVal periodo As String) As Double
+        Dim entity As New SqlClientEntity
+        Dim params As New ListDictionary
+        Dim sql As String
+
+        Try
+            params.Add("@Empresa", empresa)
+            params.Add("@Obra", codObra)
+            params.Add("@NumOrc", numOrcamento)
+            params.Add("@Serv", servico)
+            params.Add("@Item", item)
+            params.Add("@Seq", sequencia)
+            sql = "SELECT ISNULL(SUM(Qtde_eoc), 0) AS Total FROM EstruturaOrcaCronograma " &
+                  "WHERE Empresa_eoc = @Empresa AND Obra_eoc = @Obra AND NumOrca_eoc = @NumOrc " &
+                  "AND Serv_eoc = @Serv AND Item_eoc = @Item AND Sequencia_eoc = @Seq"
+            If Not String.IsNullOrEmpty(periodo) Then
+                params.Add("@Periodo", CDate(periodo))
+                sql &= " AND Periodo_eoc = @Periodo"
+            End If
+            entity.LoadFromSql(sql, params)
+
+            Return CDbl(entity.GetColumn("Total"))
+        Catch ex As Exception
+            Throw
+        End Try
+    End Function
+
 End Class
