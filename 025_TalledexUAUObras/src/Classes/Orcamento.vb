@@ -340,7 +340,7 @@ Public Class Orcamento
                 Return String.Format("A composição {0} não foi encontrada pelo código de serviço informado.", Servico)
             End If
 
-            resultadoPermissao = gerPermissao.UsuarioPossuiPermissao(_usuarioLogado, CType(_empresa, Short), _obra, "OBORCOBR", EnumPermissaoUAU.IncluirRegistros)
+            resultadoPermissao = gerPermissao.UsuarioPossuiPermissao(_usuarioLogado, CType(_empresa, Short), _obra, "OBORCOBR", EnumPermissaoUAU.Inclusao)
             If Not resultadoPermissao.TemPermissao Then
                 Return resultadoPermissao.MensValidacao
             End If
@@ -408,7 +408,7 @@ Public Class Orcamento
                 Return resultado
             End If
 
-            resultadoPermissao = gerPermissao.UsuarioPossuiPermissao(UsuarioLogado, CType(Empresa, Short), Obra, "OBORCOBR", EnumPermissaoUAU.AlterarRegistros)
+            resultadoPermissao = gerPermissao.UsuarioPossuiPermissao(UsuarioLogado, CType(Empresa, Short), Obra, "OBORCOBR", EnumPermissaoUAU.Alteracao)
             If Not resultadoPermissao.TemPermissao Then
                 resultado.Mensagem = resultadoPermissao.MensValidacao
                 Return resultado
@@ -1483,7 +1483,7 @@ Public Class Orcamento
         ' the lookup. When nothing matches, they keep their values and Sucesso is False.
         Dim resultado As New ResultadoExecucao
         gerOrca = New GerOrcamento
-        Dim planilha As New Planilha
+        Dim planilha As New UAU.Repositorio.Planilha
 
         Try
 
@@ -1598,7 +1598,7 @@ Public Class Orcamento
     ''' <remarks></remarks>
     Public Function ExcluirItemDoOrcamento(ByVal item As String, ByVal servico As String) As ResultadoExecucao
         Dim resultado As New ResultadoExecucao
-        Dim planilha As New Planilha
+        Dim planilha As New UAU.Repositorio.Planilha
         Try
             ' Sub-services are rows whose Item_pla starts with the item plus a dot. For example,
             ' item 02 matches 02.01 and 02.01.03 but not 020. EscaparTextoSql doubles quotes only,
@@ -1792,9 +1792,9 @@ Public Class Orcamento
     ''' <remarks></remarks>
     Public Function VerificarExistenciaServicoEmOutroItem(ByVal empresa As Short, ByVal obra As String, numOrcamento As Integer, ByVal item As String,
                                                           ByVal servico As String) As Boolean
-        Dim planilha As Planilha
+        Dim planilha As UAU.Repositorio.Planilha
         Try
-            planilha = New Planilha
+            planilha = New UAU.Repositorio.Planilha
             planilha.loadDefaultView(String.Format("SELECT Item_Pla FROM Planilha WHERE Empresa_Pla = {0} AND Obra_Pla = '{1}' AND NumOrca_Pla = {2} AND Item_Pla <> '{3}' AND serv_pla = '{4}'",
                                                    empresa, EscaparTextoSql(obra), numOrcamento, EscaparTextoSql(item), EscaparTextoSql(servico)))
 
@@ -1815,9 +1815,9 @@ Public Class Orcamento
     ''' <returns></returns>
     ''' <remarks></remarks>
     Public Function VerificarSeServicoEComposicaoAuxiliarDeOutro(ByVal empresa As Short, ByVal obra As String, numOrcamento As Integer, ByVal servico As String) As Boolean
-        Dim planilha As Planilha
+        Dim planilha As UAU.Repositorio.Planilha
         Try
-            planilha = New Planilha
+            planilha = New UAU.Repositorio.Planilha
             planilha.loadDefaultView(String.Format("SELECT Ins_cio FROM CINSORCA WHERE Empresa_cio = {0} AND Obra_cio = '{1}' AND NumOrca_cio = {2} AND Ins_cio = '{3}' AND TIns_cio = 1",
                                                    empresa, EscaparTextoSql(obra), numOrcamento, EscaparTextoSql(servico)))
 
@@ -1838,12 +1838,12 @@ Public Class Orcamento
     ''' <returns></returns>
     ''' <remarks></remarks>
     Public Function VerificarSeServicoAuxiliarEServicoAuxiliarDeOutro(ByVal empresa As Short, ByVal obra As String, numOrcamento As Integer, ByVal servicoMae As String, servicoAuxiliar As String) As Boolean
-        Dim planilha As Planilha
+        Dim planilha As UAU.Repositorio.Planilha
         Try
             ' Comp_cio <> servicoMae leaves out the calling composition's own reference.
             ' EliminarInsumosDeServicoDoOrcamento still holds that row when it asks, so without
             ' this filter the auxiliary would always look shared.
-            planilha = New Planilha
+            planilha = New UAU.Repositorio.Planilha
             planilha.loadDefaultView(String.Format("SELECT Ins_cio FROM CINSORCA WHERE Empresa_cio = {0} AND Obra_cio = '{1}' AND NumOrca_cio = {2} AND Ins_cio = '{3}' AND Comp_cio <> '{4}' AND TIns_cio = 1",
                                                    empresa, EscaparTextoSql(obra), numOrcamento, EscaparTextoSql(servicoAuxiliar), EscaparTextoSql(servicoMae)))
 
@@ -1865,7 +1865,7 @@ Public Class Orcamento
     Public Sub ExluirComentariosServico(ByVal empresa As Short, ByVal obra As String, numOrcamento As Integer, item As String, servico As String)
         Dim usuario As New GerUsuarios
         Dim dadosUsuario As New Usuarios
-        Dim planilha As New Planilha
+        Dim planilha As New UAU.Repositorio.Planilha
         Try
 
             dadosUsuario = usuario.ConsultarUsuarioPorChave(_usuarioLogado)
@@ -1966,7 +1966,7 @@ Public Class Orcamento
     ''' <remarks></remarks>
     Public Sub EliminarInsumosDeServicoDoOrcamento(ByVal empresa As Short, ByVal obra As String, numOrcamento As Integer, ByVal item As String, ByVal servico As String)
         Dim cinsOrca As New CInsOrca
-        Dim planilha As New Planilha
+        Dim planilha As New UAU.Repositorio.Planilha
         Try
             'Elimina os insumos do serviço
 
