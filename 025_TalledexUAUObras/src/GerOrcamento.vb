@@ -358,4 +358,140 @@ Partial Public Class GerOrcamento
         End Try
     End Function
 
+    ''' <summary>
+    ''' The services of the budget (Planilha lines other than the items, whose service is "-1") with
+    ''' their structures (EstruturaOrca, named in ItensDeEstrutura), as the budget export reads them:
+    ''' a structure's quantity in place of the service's where it has one.
+    ''' </summary>
+    Public Function ConsultarItensOrcamento(ByVal empresa As Short, ByVal obra As String, ByVal numOrcamento As Short) As UAUADODB.Recordset
+        Dim params As New ListDictionary
+
+        Try
+            params.Add("@Empresa", empresa)
+            params.Add("@Obra", obra)
+            params.Add("@NumOrc", numOrcamento)
+
+            Return New UAU.Repositorio.Planilha().LoadSqlRecordset("SELECT " & CamposItensOrcamento & " " & OrigemItensOrcamento &
+                                                                   " ORDER BY Item_pla, Serv_pla, eo.Sequencia_eo", params)
+        Catch ex As Exception
+            Throw
+        End Try
+    End Function
+
+    ''' <summary>
+    ''' One page (from 1) of ConsultarItensOrcamento, with the number of pages.
+    ''' </summary>
+    Public Function ConsultarItensOrcamentoPaginado(ByVal empresa As Short, ByVal obra As String, ByVal numOrcamento As Short, ByVal page As Integer, ByVal pageSize As Integer) As IntegracaoMobileAPI.Orcamento.DTOs.ExportarOrcamentoEstruturaResponsePaginada
+        Dim entity As New SqlClientEntity
+        Dim params As New ListDictionary
+        Dim ret As New IntegracaoMobileAPI.Orcamento.DTOs.ExportarOrcamentoEstruturaResponsePaginada
+
+        Try
+            params.Add("@Empresa", empresa)
+            params.Add("@Obra", obra)
+            params.Add("@NumOrc", numOrcamento)
+            params.Add("@Inicio", (page - 1) * pageSize + 1)
+            params.Add("@Fim", page * pageSize)
+            entity.LoadFromSql("SELECT * FROM (SELECT " & CamposItensOrcamento & ", " &
+                               "ROW_NUMBER() OVER(ORDER BY Item_pla, Serv_pla, eo.Sequencia_eo) AS RowN, COUNT(*) OVER() AS totalPage " &
+                               OrigemItensOrcamento & ") AS A WHERE A.RowN BETWEEN @Inicio AND @Fim ORDER BY A.RowN", params)
+
+            ret.Page = page
+            ret.Lista = entity.GetToList(Of IntegracaoMobileAPI.Orcamento.DTOs.ExportarOrcamentoEstruturaList)()
+            ret.TotalPage = If(ret.Lista.Count > 0, CInt(Math.Ceiling(ret.Lista(0).totalPage / pageSize)), 1)
+
+            Return ret
+        Catch ex As Exception
+            Throw
+        End Try
+    End Function
+
+    Private Const CamposItensOrcamento As String =
+        "Empresa_pla AS CodigoEmpresa, Obra_pla AS CodigoObra, NumOrca_pla AS CodigoOrcamento, Item_pla AS Item, " &
+        "Serv_pla AS CodigoServico, Descr_pla AS Descricao, eo.CodItem_eo AS CodigoEstrutura, Desc_cger AS Estrutura, " &
+        "ISNULL(eo.Qtde_eo, Qdade_pla) AS Quantidade, eo.Sequencia_eo AS Sequencia, Dini_pla AS DataInicio, " &
+        "Dfim_pla AS DataFim, Unid_pla AS Unidade, Integrado_pla AS Integrado, " &
+        "CodExternoInteg_pla AS CodigoExternoIntegracao, eo.Tipo_eo AS Tipo"
+
+    Private Const OrigemItensOrcamento As String =
+        "FROM Planilha " &
+        "LEFT JOIN EstruturaOrca AS eo ON eo.Empresa_eo = Empresa_pla AND eo.Obra_eo = Obra_pla " &
+        "AND eo.NumOrca_eo = NumOrca_pla AND eo.Item_eo = Item_pla AND eo.Serv_eo = Serv_pla " &
+        "LEFT JOIN ItensDeEstrutura ON Codigo_cger = eo.CodItem_eo " &
+        "WHERE Empresa_pla = @Empresa AND Obra_pla = @Obra AND NumOrca_pla = @NumOrc AND Serv_pla <> '-1'"
+
+    ''' <summary>
+    ''' The budget sheet lines of one kind (the items, whose service is "-1", the services, or both),
+    ''' each with the quantity followed up so far (PlanilhaAcServico) as QtdeAcomp.
+    ''' </summary>
+    Public Function ConsultarPlanilhaPorOrcamentoComAcompanhamento(ByVal empresa As Short, ByVal obra As String, ByVal numOrcamento As Short, ByVal tipoItem As enTpItem) As UAU.Repositorio.Planilha
+        Dim planilha As New UAU.Repositorio.Planilha
+        Dim params As New ListDictionary
+
+        Try
+            params.Add("@Empresa", empresa)
+            params.Add("@Obra", obra)
+            params.Add("@NumOrc", numOrcamento)
+            planilha.LoadFromSql("SELECT Planilha.*, (SELECT ISNULL(SUM(Qtde_pas), 0) FROM PlanilhaAcServico " &
+                                 "WHERE Empresa_pas = Empresa_pla AND Obra_pas = Obra_pla AND NumOrca_pas = NumOrca_pla " &
+                                 "AND Item_pas = Item_pla AND Serv_pas = Serv_pla) AS QtdeAcomp " &
+                                 "FROM Planilha WHERE Empresa_pla = @Empresa AND Obra_pla = @Obra AND NumOrca_pla = @NumOrc" &
+                                 If(tipoItem = enTpItem.item, " AND Serv_pla = '-1'", If(tipoItem = enTpItem.servico, " AND Serv_pla <> '-1'", "")) &
+                                 " ORDER BY Item_pla, Serv_pla", params)
+
+            Return planilha
+        Catch ex As Exception
+            Throw
+        End Try
+    End Function
+
+    ''' <summary>
+    ''' The structures (EstruturaOrca) of a service of an item, each with the quantity followed up so
+    ''' far for its sequence (PlanilhaAcServico) as QtdeAcomp.
+    ''' </summary>
+    Public Function ConsultarEstruturaOrcaComAcompanhamento(ByVal empresa As Integer, ByVal obra As String, ByVal numOrcamento As Integer, ByVal item As String, ByVal servico As String) As EstruturaOrca
+        Dim estrutura As New EstruturaOrca
+        Dim params As New ListDictionary
+
+        Try
+            params.Add("@Empresa", empresa)
+            params.Add("@Obra", obra)
+            params.Add("@NumOrc", numOrcamento)
+            params.Add("@Item", item)
+            params.Add("@Serv", servico)
+            estrutura.LoadFromSql("SELECT EstruturaOrca.*, (SELECT ISNULL(SUM(Qtde_pas), 0) FROM PlanilhaAcServico " &
+                                  "WHERE Empresa_pas = Empresa_eo AND Obra_pas = Obra_eo AND NumOrca_pas = NumOrca_eo " &
+                                  "AND Item_pas = Item_eo AND Serv_pas = Serv_eo AND Sequencia_pas = Sequencia_eo) AS QtdeAcomp " &
+                                  "FROM EstruturaOrca WHERE Empresa_eo = @Empresa AND Obra_eo = @Obra AND NumOrca_eo = @NumOrc " &
+                                  "AND Item_eo = @Item AND Serv_eo = @Serv ORDER BY Sequencia_eo", params)
+
+            Return estrutura
+        Catch ex As Exception
+            Throw
+        End Try
+    End Function
+
+    ''' <summary>
+    ''' The composition inputs (CInsOrca) of the budget in the works of a "empresa|obra,..." list, of one
+    ''' composition when one is given, and only the charges (Encargo_cio 1) when somenteEncargos.
+    ''' </summary>
+    Public Function ConsultarInsumosOrcamento(ByVal empresaObra As String, ByVal numOrcamento As Integer, ByVal somenteEncargos As Boolean, ByVal composicao As String) As CInsOrca
+        Dim cInsOrca As New CInsOrca
+        Dim params As New ListDictionary
+
+        Try
+            params.Add("@EmpresaObra", empresaObra)
+            params.Add("@NumOrc", numOrcamento)
+            params.Add("@Comp", If(composicao, ""))
+            cInsOrca.LoadFromSql("SELECT CInsOrca.* FROM CInsOrca " &
+                                 "INNER JOIN fn_ListEmpObr(@EmpresaObra, ',') AS EmpObr ON EmpObr.Empresa = Empresa_cio AND EmpObr.Obra = Obra_cio " &
+                                 "WHERE NumOrca_cio = @NumOrc AND (@Comp = '' OR Comp_cio = @Comp)" &
+                                 If(somenteEncargos, " AND Encargo_cio = 1", "") & " ORDER BY Comp_cio, Ins_cio", params)
+
+            Return cInsOrca
+        Catch ex As Exception
+            Throw
+        End Try
+    End Function
+
 End Class
