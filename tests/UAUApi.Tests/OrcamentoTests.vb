@@ -1,3 +1,5 @@
+Imports Newtonsoft.Json
+
 <Collection("Api")>
 Public Class OrcamentoTests
     Private ReadOnly api As ApiFixture
@@ -25,5 +27,30 @@ Public Class OrcamentoTests
         Assert.Equal(5, CInt(api.Executar("SELECT Qtde_eo FROM EstruturaOrca WHERE Obra_eo = 'OR1' AND Sequencia_eo = '1'")))
         Assert.Equal(15, CInt(api.Executar("SELECT Valor_eo FROM EstruturaOrca WHERE Obra_eo = 'OR1' AND Sequencia_eo = '1'")))
         Assert.Equal(0, CInt(api.Executar("SELECT Calculado_orc FROM Orcamento WHERE Obra_orc = 'OR1'")))
+    End Sub
+
+    ''' <summary>
+    ''' A service put in a budget: its sheet line takes the composition's description and unit with the quantity
+    ''' given, and the composition's input goes into the budget with its coefficient, price and unit.
+    ''' </summary>
+    <Fact>
+    Public Sub ServicoInseridoNoOrcamentoLevaAComposicaoEOsInsumos()
+        api.Permitir("OBORCOBR")
+        For Each comando In {
+            "INSERT INTO Empresas (Codigo_emp, Desc_emp) VALUES (6000, 'Seis')",
+            "INSERT INTO Obras (Empresa_obr, Cod_obr, Descr_obr, Status_obr) VALUES (6000, 'O6000', 'Torre', 0)",
+            "INSERT INTO Orcamento (Empresa_orc, Obra_orc, Cod_orc, Desc_orc) VALUES (6000, 'O6000', 6000, 'Torre')",
+            "INSERT INTO Composicoes (Cod_comp, Descr_comp, Unid_comp, Prod_comp, Custo_comp, CivilPes_comp, AtInat_comp) VALUES ('C6000', 'Alvenaria', 'm2', 1, 'D', 0, 0)",
+            "INSERT INTO InsumosGeral (Cod_ins, Descr_ins, Unid_ins, Preco_ins, Tipo_ins, Encargo_ins, AtInat_ins) VALUES ('I6000', 'Tijolo', 'un', 0.5, 3, 0, 0)",
+            "INSERT INTO UnidInsumoGeral (CodIns_UnIns, CodUn_UnIns, Padrao_UnIns) VALUES ('I6000', 'un', 1)",
+            "INSERT INTO CompInsGeral (Comp_cins, Ins_cins, Coef_cins, Tins_cins) VALUES ('C6000', 'I6000', 25, 0)"}
+            api.Executar(comando)
+        Next
+
+        api.Postar("Orcamento/InserirServicoOrcamento", JsonConvert.SerializeObject(New With {.ServicosOrcamento = {New With {
+            .empresa = 6000, .obra = "O6000", .numOrcamento = 6000, .item = "01", .servico = "C6000", .quantidade = 10, .usuario = "API"}}}))
+        Assert.Equal("Alvenaria m2 10", api.Executar("SELECT Descr_pla + ' ' + Unid_pla + ' ' + CAST(CAST(Qdade_pla AS INT) AS VARCHAR) FROM Planilha WHERE Empresa_pla = 6000 AND Item_pla = '01' AND Serv_pla = 'C6000'"))
+        Assert.Equal("I6000 un", api.Executar("SELECT Ins_cio + ' ' + CodUn_InsO FROM CInsOrca INNER JOIN InsumoOrca ON Empresa_InsO = Empresa_cio AND Obra_InsO = Obra_cio AND CodOrc_InsO = NumOrca_cio AND CodIns_InsO = Ins_cio WHERE Empresa_cio = 6000 AND Comp_cio = 'C6000'"))
+        Assert.Equal(12.5D, CDec(api.Executar("SELECT Coef_cio * Preco_cio FROM CInsOrca WHERE Empresa_cio = 6000 AND Comp_cio = 'C6000'")))
     End Sub
 End Class
