@@ -199,29 +199,8 @@ Partial Public Class GerOrcamento
     ''' The quantity already followed up (PlanilhaAcServico) for a service of an item in one period.
     ''' </summary>
     Public Function ConsultarQtdeAcompOrcaPorPeriodo(ByVal empresa As Integer, ByVal codObra As String, ByVal numOrcamento As Integer, ByVal servico As String, ByVal item As String, ByVal periodo As Date) As Double
-        Dim entity As New SqlClientEntity
-        Dim params As New ListDictionary
-
-        Try
-            params.Add("@Empresa", empresa)
-            params.Add("@Obra", codObra)
-            params.Add("@NumOrc", numOrcamento)
-            params.Add("@Serv", servico)
-            params.Add("@Item", item)
-            params.Add("@Periodo", periodo)
-            entity.LoadFromSql("SELECT ISNULL(SUM(Qtde_pas), 0) AS Qtde " &
-                               "FROM PlanilhaAcServico " &
-                               "WHERE Empresa_pas = @Empresa AND Obra_pas = @Obra AND NumOrca_pas = @NumOrc " &
-                               "AND Serv_pas = @Serv AND Item_pas = @Item AND Periodo_pas = @Periodo", params)
-
-            If entity.RowCount = 0 OrElse IsDBNull(entity.GetColumn("Qtde")) Then
-                Return 0
-            End If
-
-            Return CDbl(entity.GetColumn("Qtde"))
-        Catch ex As Exception
-            Throw
-        End Try
+        Return SomarAcompOrca(empresa, codObra, numOrcamento, "AND Serv_pas = @Serv AND Item_pas = @Item AND Periodo_pas = @Periodo",
+                              New ListDictionary From {{"@Serv", servico}, {"@Item", item}, {"@Periodo", periodo}})
     End Function
 
     ''' <summary>
