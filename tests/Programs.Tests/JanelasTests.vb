@@ -21,8 +21,9 @@ Public Class JanelasTests
         ' itself (the "\" it joins with names one file in the site folder here) and reads the site's Web.config.
         Dim site = PastaTemporaria()
         Dim bin = CopiarSaida("017_UAUWebConfigurador", Path.Combine(site, "bin"))
-        Rodar(bin, Path.Combine(bin, "UAUWebConfigurador.exe"), "", segundos:=15)
-        Assert.True(File.Exists(Path.Combine(site, "bin\output.txt")))
+        Dim saida = Path.Combine(site, "bin\output.txt")
+        Rodar(bin, Path.Combine(bin, "UAUWebConfigurador.exe"), "", ate:=Function() File.Exists(saida))
+        Assert.True(File.Exists(saida))
     End Sub
 
     <Fact>

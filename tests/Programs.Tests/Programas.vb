@@ -76,8 +76,9 @@ Public Module Programas
         Next
     End Sub
 
-    ''' <summary>Runs a program with mono in a folder and returns what it wrote; it is ended after the time given.</summary>
-    Public Function Rodar(pasta As String, programa As String, argumentos As String, Optional segundos As Integer = 60, Optional caminho As String = Nothing) As String
+    ''' <summary>Runs a program with mono in a folder and returns what it wrote; it is ended after the time given, or
+    ''' as soon as <paramref name="ate"/> holds.</summary>
+    Public Function Rodar(pasta As String, programa As String, argumentos As String, Optional segundos As Integer = 60, Optional caminho As String = Nothing, Optional ate As Func(Of Boolean) = Nothing) As String
         Dim info As New ProcessStartInfo("mono", """" & programa & """ " & argumentos) With {
             .UseShellExecute = False, .WorkingDirectory = pasta, .RedirectStandardOutput = True, .RedirectStandardError = True}
         If caminho IsNot Nothing Then info.EnvironmentVariables("PATH") = caminho & ":" & Environment.GetEnvironmentVariable("PATH")
@@ -88,7 +89,10 @@ Public Module Programas
             processo.Start()
             processo.BeginOutputReadLine()
             processo.BeginErrorReadLine()
-            If Not processo.WaitForExit(segundos * 1000) Then processo.Kill()
+            Dim fim = DateTime.Now.AddSeconds(segundos)
+            Do Until processo.WaitForExit(500) OrElse DateTime.Now > fim OrElse (ate IsNot Nothing AndAlso ate())
+            Loop
+            If Not processo.HasExited Then processo.Kill()
             processo.WaitForExit()
         End Using
         SyncLock saidaTexto
