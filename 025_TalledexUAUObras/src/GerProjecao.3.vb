@@ -457,7 +457,7 @@ Partial Public Class GerProjecao
         Else
             ' A missing or non-numeric city becomes 0, which is then passed to the query as "no
             ' supplier city". This 0 is cached like any other value.
-            If Not Integer.TryParse(CType(manager.ConsultarEnderecoPorPessoaETipo(CodigoPessoa, TipoEndereco.Principal), _PesEndereco) _
+            If Not Integer.TryParse(CType(manager.ConsultarEnderecoPorPessoaETipo(CodigoPessoa, PesEndereco.TipoEndereco.Principal), _PesEndereco) _
                    .GetInfoData().GetValueColumn("NumCid_pend"), ValorCache) Then ValorCache = 0
 
             cacheCidadeFornecedor(CodigoPessoa) = ValorCache
