@@ -59,4 +59,23 @@ Public Class VendasTests
         Dim empreendimentos = Talledex.UAU.Comp.MetodosGerais.RetornaDataTable(New Talledex.UAU.Comp.GerAtendimento().ConsultarEmpreendimentosCliente(401))
         Assert.Equal({"9|W1", "9|W2"}, empreendimentos.Rows.Cast(Of DataRow)().Select(Function(r) CStr(r("EmpObra"))).OrderBy(Function(e) e))
     End Sub
+
+    <Fact>
+    Public Sub CreditoDeCorrecaoDaVendaSomaAsParcelasDosTiposDeDescontoDaGestaoFinanceira()
+        ' 018 GerGestaoFinImob: the types configured with Desconto 1 (pre and post financing) count; the
+        ' month's credit takes only what was received in that month.
+        _banco.Executar("INSERT INTO ConfigGestaoFinImobParcelasPreFin (Empresa_cgpre, Obra_cgpre, TipoPar_cgpre, Desconto_cgpre) VALUES (11, 'GF1', 'CM', 1)")
+        _banco.Executar("INSERT INTO ConfigGestaoFinImobParcelasPreFin (Empresa_cgpre, Obra_cgpre, TipoPar_cgpre, Desconto_cgpre) VALUES (11, 'GF1', 'XX', 0)")
+        _banco.Executar("INSERT INTO ConfigGestaoFinImobParcelasPosFin (Empresa_cgpos, Obra_cgpos, TipoPar_cgpos, Desconto_cgpos) VALUES (11, 'GF1', 'CP', 1)")
+        For Each parcela In {("CM", 100), ("CP", 50), ("XX", 999)}
+            _banco.Executar($"INSERT INTO ContasReceber (Empresa_prc, Obra_Prc, NumVend_prc, NumParc_Prc, Tipo_Prc, NumParcGer_Prc, Valor_Prc) VALUES (11, 'GF1', 1, 1, '{parcela.Item1}', 1, {parcela.Item2})")
+        Next
+        For Each recebida In {("CM", 30, "2026-03-10"), ("CP", 20, "2026-04-02"), ("XX", 500, "2026-03-11")}
+            _banco.Executar($"INSERT INTO Recebidas (Empresa_rec, Obra_Rec, NumVend_Rec, NumParc_Rec, Tipo_Rec, NumParcGer_Rec, Valor_Rec, Data_Rec) VALUES (11, 'GF1', 1, 2, '{recebida.Item1}', 2, {recebida.Item2}, '{recebida.Item3}')")
+        Next
+
+        Dim gestao As New Talledex.UAU.Vendas.Gerenciadores.GerGestaoFinImob
+        Assert.Equal(200.0, gestao.BuscaValorDeCreditoCorrecaoDaVenda(11, "GF1", 1, ""))
+        Assert.Equal(30.0, gestao.BuscaValorDeCreditoCorrecaoDaVendaMes(11, "GF1", 1, New Date(2026, 3, 15), ""))
+    End Sub
 End Class
