@@ -370,7 +370,7 @@ Partial Public Class GerRecebimento
                     .ValorTotalAcreDesc = Decimal.Round(.ValorTotalAcreDesc, casasDecimais)
                     .ValorTotalPago = Decimal.Round(.ValorTotalPago, casasDecimais)
                     .ValorTotalParcela = Decimal.Round(.ValorTotalParcela, casasDecimais)
-                    .ValorPrincipal = Decimal.Round(.ValorPrincipal, casasDecimais)
+                    .ValorPrincipal = Decimal.Round(CDec(.ValorPrincipal), casasDecimais)
                 End With
             End Sub)
             parcelas = listaParcelas

@@ -1130,6 +1130,25 @@ Public Class DTORecebimentoParcela
         End Set
     End Property
 
+    ''' <summary>
+    ''' The instalment's amounts in the receipt's breakdown (balance, totals, late-payment charges,
+    ''' increases and discounts), in Decimal: GerRecebimento rounds them to cents before receiving.
+    ''' </summary>
+    Public Property SaldoParcela As Decimal
+    Public Property ValorTotalParcela As Decimal
+    Public Property ValorTotalPago As Decimal
+    Public Property ValorTotalAcreDesc As Decimal
+    Public Property ValorAcessoriasPrincipal As Decimal
+    Public Property MultaInadimplencia As Decimal
+    Public Property JurosInadimplencia As Decimal
+    Public Property CorrecaoPosFixadoInadimplencia As Decimal
+    Public Property AcrescimoFinanceiro As Decimal
+    Public Property AcrescimoInfraBR As Decimal
+    Public Property AcrescimoOutro As Decimal
+    Public Property DescontoFinanceiro As Decimal
+    Public Property DescontoIncondicional As Decimal
+    Public Property DescontoInflacionario As Decimal
+
 #End Region
 
 #Region "MÉTODOS"
