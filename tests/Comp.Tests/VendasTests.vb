@@ -78,4 +78,30 @@ Public Class VendasTests
         Assert.Equal(200.0, gestao.BuscaValorDeCreditoCorrecaoDaVenda(11, "GF1", 1, ""))
         Assert.Equal(30.0, gestao.BuscaValorDeCreditoCorrecaoDaVendaMes(11, "GF1", 1, New Date(2026, 3, 15), ""))
     End Sub
+
+    <Fact>
+    Public Sub RecebimentoSimplificadoDeVendaApontaVendaInexistenteDataAnteriorEParcelaDuplicadaOuAusente()
+        ' 018 GerRecebimento: the checks of a simplified receipt of sales before it is received.
+        _banco.Executar("INSERT INTO Vendas (Empresa_ven, Obra_Ven, Num_Ven, Data_Ven, Status_Ven) VALUES (12, 'RS1', 1, '2026-01-10', 0)")
+        _banco.Executar("INSERT INTO ContasReceber (Empresa_prc, Obra_Prc, NumVend_prc, NumParc_Prc, Tipo_Prc, NumParcGer_Prc) VALUES (12, 'RS1', 1, 1, 'P', 1)")
+        Dim parcela = Function(venda As Integer, numero As Integer) New Talledex.UAU.Vendas.DTOs.Recebimento.DTORecebimentoParcelaSimplificada With {
+            .Obra = "RS1", .NumeroContrato = venda, .NumParc = numero, .NumParcGer = numero, .TipoParc = "P"}
+        Dim recebimento = Function(data As Date) New Talledex.UAU.Vendas.DTOs.Recebimento.DTORecebimentoSimplificado With {
+            .Empresa = 12, .DataRecebimento = data, .OrigemRecebimento = Talledex.UAU.Vendas.Enumeradores.EnumeradoresVenda.OrigemRecebimento.Venda,
+            .TipoRecebimento = Talledex.UAU.Vendas.Enumeradores.EnumeradoresVenda.TipoRecebimento.TotalParcelas}
+        Dim gerenciador As New Talledex.UAU.Vendas.Gerenciadores.GerRecebimento
+
+        Dim valido = recebimento(New Date(2026, 2, 1))
+        valido.Parcelas.Add(parcela(1, 1))
+        Assert.True(gerenciador.ValidarRecebimentoSimplificado(valido).Sucesso)
+
+        Dim invalido = recebimento(New Date(2026, 1, 5))
+        invalido.Parcelas.AddRange({parcela(1, 1), parcela(1, 1), parcela(1, 2), parcela(2, 1)})
+        Dim resultado = gerenciador.ValidarRecebimentoSimplificado(invalido)
+        Assert.False(resultado.Sucesso)
+        Assert.Contains("[12]-[RS1]-[2] A venda informada não existe!", resultado.Mensagem)
+        Assert.Contains("A data de recebimento não pode ser inferior a data da venda!", resultado.Mensagem)
+        Assert.Contains("[12]-[RS1]-[1]-[1]-[1]-[P] A parcela está duplicada na lista.!", resultado.Mensagem)
+        Assert.Contains("[12]-[RS1]-[1]-[2]-[2]-[P] A parcela informada não existe em contas a receber!", resultado.Mensagem)
+    End Sub
 End Class

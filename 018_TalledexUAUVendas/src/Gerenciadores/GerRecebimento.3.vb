@@ -422,7 +422,7 @@ Partial Public Class GerRecebimento
                     historicoContabil = IIf(gerConfiguracoesUAU.ConsultaConfigEmpresa(DTOAssistenteRecebimento.Empresa, "WHistoricoContabil", "").ToUpper = "SIM", True, False)
                 End Using
 
-                Using gerBoleto As New GerBoleto
+                Using gerBoleto As New Comp.Boletos.GerBoleto
 
                     If Not String.IsNullOrWhiteSpace(DTOAssistenteRecebimento.HistContabil) Then
                         ' The cleaned values are written back into the caller's DTO, so the later
@@ -435,7 +435,7 @@ Partial Public Class GerRecebimento
                         Using gerBanco As New GerBanco
                             ' A non-numeric Banco makes CInt throw. That exception leaves the
                             ' method instead of becoming a message.
-                            Dim bancoEmpresa As Tabelas.Banco = gerBanco.ConsultarBancoPorChave(CInt(DTOAssistenteRecebimento.Banco))
+                            Dim bancoEmpresa As Tabelas.Bancos = gerBanco.ConsultarBancoPorChave(CInt(DTOAssistenteRecebimento.Banco))
                             If bancoEmpresa.RowCount = 0 Then
                                 resultadoExecucao.AddMensagem("O banco informado para depósito não existe.")
                             End If
@@ -447,7 +447,7 @@ Partial Public Class GerRecebimento
                         Using gerBanco As New GerBanco
                             ' The account is looked up under this company and bank code. A result
                             ' of Nothing, not an empty row set, means it does not exist.
-                            Dim contaEmpresa As Tabelas.Bco = gerBanco.ConsultaContaCorrente(DTOAssistenteRecebimento.Empresa, CShort(DTOAssistenteRecebimento.Banco), DTOAssistenteRecebimento.Conta)
+                            Dim contaEmpresa As Tabelas.CCorrenteInfo = gerBanco.ConsultaContaCorrente(DTOAssistenteRecebimento.Empresa, CShort(DTOAssistenteRecebimento.Banco), DTOAssistenteRecebimento.Conta)
                             If IsNothing(contaEmpresa) Then
                                 resultadoExecucao.AddMensagem("A conta corrente informada para depósito não existe.")
                             End If
