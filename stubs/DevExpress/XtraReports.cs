@@ -437,8 +437,24 @@ namespace DevExpress.XtraReports.UI
 
         public void CreateDocument() { }
 
-        public void ExportToPdf(Stream stream) => BlankPdf.Write(stream);
+        // The page holds the text of the report's controls, one a line (as the designer or the report's
+        // code set it: no field is bound).
+        public void ExportToPdf(Stream stream) => PlainPdf.Write(stream, Texts(Bands));
 
-        public void ExportToPdf(string path) => BlankPdf.Write(path);
+        public void ExportToPdf(string path)
+        {
+            using (var fs = File.Create(path)) ExportToPdf(fs);
+        }
+
+        private static IEnumerable<string> Texts(IEnumerable<XRControl> controls)
+        {
+            foreach (var control in controls)
+            {
+                if (!string.IsNullOrEmpty(control.Text)) yield return control.Text;
+                foreach (var text in Texts(control.Controls)) yield return text;
+                if (control is XtraReportBase detail)
+                    foreach (var text in Texts(detail.Bands)) yield return text;
+            }
+        }
     }
 }

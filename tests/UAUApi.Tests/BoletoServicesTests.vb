@@ -1,3 +1,5 @@
+Imports Newtonsoft.Json.Linq
+
 <Collection("Api")>
 Public Class BoletoServicesTests
     Private ReadOnly api As ApiFixture
@@ -24,5 +26,27 @@ Public Class BoletoServicesTests
         Dim texto = api.Postar("BoletoServices/ObterMensagemDoBoleto",
             "{""seu_numero"":55,""cod_banco"":1,""cod_empresa"":2,""carteira"":""17"",""instrucao"":""Parcela [Nº da Parcela]/[Total de Parcela] da venda [Nº Venda] obra [Obra], valor [Valor da Parcela], vence em [Data de Vencimento]""}")
         Assert.Equal("""PARCELA 3  /12  DA VENDA 10     OBRA OB5  , VALOR 100,50, VENCE EM 10/02/2024""", texto)
+    End Sub
+
+    ''' <summary>
+    ''' A booklet of one slip, in both layouts (three slips a page upright, two a page across): a PDF that holds the
+    ''' captions of the booklet's slip.
+    ''' </summary>
+    <Fact>
+    Public Sub CarneDoBoletoSaiEmPdfNasDuasDisposicoes()
+        api.Executar("INSERT INTO Empresas (Codigo_emp, Desc_emp, CGC_emp, TipoInsc_emp) VALUES (4, 'Delta', '12345678000190', 1)")
+        api.Executar("INSERT INTO Pessoas (Cod_pes, Nome_pes, Tipo_pes, Cpf_pes) VALUES (9, 'Eva', 0, '12345678909')")
+        api.Executar("INSERT INTO Bancos (Numero_banco, Nome_banco) VALUES (104, 'Caixa')")
+        api.Executar("INSERT INTO Boleto (SeuNum_Bol, Banco_Bol, ClienteVen_Bol, Empresa_bol, DataGera_bol, DataEmis_Bol, DataVenc_bol, ValDoc_Bol, ValCobrado_bol, ValDesconto_bol, ValDeducao_Bol, ValMoraMulta_Bol, ValAcrescimo_Bol, CampoLivre_Bol, NossoNum_Bol, InstrucaoImp_Bol) " &
+                     "VALUES (56, 104, 9, 4, '2024-01-05', '2024-01-05', '2024-02-10', 100.5, 0, 0, 0, 0, 0, '1234567890123456789012345', '14/000056', '')")
+        api.Executar("INSERT INTO RecebAuto (SeuNum_Rea, Banco_Rea, Empresa_rea, ObraPrc_Rea, NumVendPrc_Rea) VALUES (56, 104, 4, 'OB6', 12)")
+
+        For Each disposicao In {"""CarneTresBoletosPaginaNaVertical"": true, ""CarneDoisBoletosPaginaNaHorizontal"": false",
+                                """CarneTresBoletosPaginaNaVertical"": false, ""CarneDoisBoletosPaginaNaHorizontal"": true"}
+            Dim texto = api.Postar("BoletoServices/GerarPDFCarne", "{""filtroChavesBoleto"": [{""banco"": 104, ""seuNumero"": 56}], " & disposicao & "}")
+            Dim pdf = Text.Encoding.GetEncoding("iso-8859-1").GetString(Convert.FromBase64String(CStr(JArray.Parse(texto)(0)("carne"))))
+            Assert.StartsWith("%PDF", pdf)
+            Assert.Contains("(Parcela/Plano)", pdf)
+        Next
     End Sub
 End Class
