@@ -1,0 +1,25 @@
+Imports System.Net
+
+<Collection("Api")>
+Public Class BancoHorasTests
+    Private ReadOnly api As ApiFixture
+
+    Public Sub New(api As ApiFixture)
+        Me.api = api
+    End Sub
+
+    ''' <summary>A batch of hour-bank entries with a work code too long and a type that is neither credit nor debit is refused whole, before any lookup, with both reasons.</summary>
+    <Fact>
+    Public Sub LoteComObraLongaETipoInvalidoRecusadoInteiro()
+        Dim lancamentos = {"""Obra"":""BH1"",""Tipo"":0", """Obra"":""BH7009"",""Tipo"":2"}.Select(Function(l) "{""Empresa"":7009," & l & ",""Matricula"":7009,""MesFolha"":""01/05/2024""," &
+            """HorasMinutosLanc"":""02:30"",""DataLancamento"":""2024-05-10T08:00:00""}")
+
+        Dim resposta = api.Cliente.PostAsync("api/v1/BancoHoras/LancarBancoHorasFuncionario", New StringContent(
+            "{""ListaBancoHoras"":[" & String.Join(",", lancamentos) & "]}", Text.Encoding.UTF8, "application/json")).Result
+        Dim texto = resposta.Content.ReadAsStringAsync().Result
+
+        Assert.Equal(HttpStatusCode.BadRequest, resposta.StatusCode)
+        Assert.Equal({"O código da obra deve possuir no máximo 5 caracteres.", "O tipo de lançamento pode ser somente (0 - Crédito/ 1 - Débito)."},
+                     texto.Split({vbCrLf}, StringSplitOptions.RemoveEmptyEntries))
+    End Sub
+End Class
