@@ -69,6 +69,8 @@ namespace GrapeCity.ActiveReports.SectionReportModel
         public System.Globalization.CultureInfo CurrencyCulture { get; set; }
         public bool CanGrow { get; set; } = true;
         public bool CanShrink { get; set; }
+        // The sub-total the report's run has summed so far.
+        internal double Sum;
     }
 
     public class Line : ARControl
@@ -126,6 +128,10 @@ namespace GrapeCity.ActiveReports.SectionReportModel
         public bool CanGrow { get; set; } = true;
         public bool CanShrink { get; set; }
         public Color BackColor { get; set; }
+
+        internal void OnFormat() => Format?.Invoke(this, EventArgs.Empty);
+        internal void OnBeforePrint() => BeforePrint?.Invoke(this, EventArgs.Empty);
+        internal void OnAfterPrint() => AfterPrint?.Invoke(this, EventArgs.Empty);
     }
 
     public class Detail : Section
