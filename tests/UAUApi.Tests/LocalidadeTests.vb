@@ -1,0 +1,23 @@
+Imports Newtonsoft.Json.Linq
+
+<Collection("Api")>
+Public Class LocalidadeTests
+    Private ReadOnly api As ApiFixture
+
+    Public Sub New(api As ApiFixture)
+        Me.api = api
+    End Sub
+
+    ''' <summary>A postcode given with its dash finds the active street under it, with its district, city and state.</summary>
+    <Fact>
+    Public Sub CepComTracoAchaOLogradouroAtivoComBairroECidade()
+        api.Executar("INSERT INTO Cidades (Num_cid, Desc_cid, DescUF_cid) VALUES (8090, 'Cidade 8090', 'GO')")
+        api.Executar("INSERT INTO Bairro (Num_brr, NumCid_brr, Desc_brr) VALUES (8090, 8090, 'Centro 8090')")
+        api.Executar("INSERT INTO Logradouro (Num_logr, Desc_Logr, CEP_Logr, AtInat_logr) VALUES (8090, 'Rua 8090', '80908090', 0), (8091, 'Rua Velha 8090', '80908090', 1)")
+        api.Executar("INSERT INTO LogBairro (NumBrr_logBrr, NumLogr_logBrr) VALUES (8090, 8090), (8090, 8091)")
+
+        Dim locais = JArray.Parse(api.Postar("Localidade/ConsultarLocalidadePorCEP", "{""Cep"":""80908-090""}"))
+        Assert.Equal({"80908090 Rua 8090 / Centro 8090 / Cidade 8090 / GO"},
+            locais.Select(Function(l) $"{l("CEP")} {l("DescricaoLogradouro")} / {l("Bairro")} / {l("Cidade")} / {l("UF")}"))
+    End Sub
+End Class
