@@ -2286,15 +2286,8 @@ WHERE  class = 1
             End If
 
             ' 0 is CPF, 1 CNPJ and 2 CEI; any other type returns "". Blank input returns ""
-            ' without a label.
-            Select Case bytTipo
-                Case 0
-                    strCpfFormat = IIf(blnConcLabel, "CPF: ", "") & Format(strCpfCnpj, "@@@.@@@.@@@-@@")
-                Case 1
-                    strCpfFormat = IIf(blnConcLabel, "CNPJ(MF): ", "") & Format(strCpfCnpj, "@@.@@@.@@@/@@@@-@@")
-                Case 2
-                    strCpfFormat = IIf(blnConcLabel, "CEI: ", "") & Format(strCpfCnpj, "@@.@@@.@@@@@/@@")
-            End Select
+            ' without a label. FormatarCpfCnpj applies the masks.
+            strCpfFormat = FormatarCpfCnpj(strCpfCnpj, bytTipo, blnConcLabel)
 
             Return strCpfFormat
 
@@ -2357,7 +2350,7 @@ WHERE  class = 1
                         strCpfFormat = "CPF: " & strCpfFormat
                     End If
                 Case Enumeradores.TipoCPFCNPJ.Juridica
-                    strCpfFormat.FormatarCNPJ()
+                    strCpfFormat = strCpfCnpj.FormatarCNPJ()
                     If blnConcLabel Then
                         strCpfFormat = "CNPJ(MF): " & strCpfFormat
                     End If
