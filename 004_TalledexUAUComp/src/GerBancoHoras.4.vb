@@ -349,7 +349,7 @@ Partial Public Class GerBancoHoras
         Dim oCapacitacao As New GerCapacitacao
         Try
             Dim rsFuncCapacitacao As UAUADODB.Recordset
-            rsFuncCapacitacao = oCapacitacao.BuscarFuncionario(entidadeBancoDeHoras.NumCapRH)
+            rsFuncCapacitacao = oCapacitacao.BuscarFuncionario(dadosFunc.NumCapRH)
 
             With entidadeBancoDeHoras
                 .Empresa = dadosFunc.Empresa
