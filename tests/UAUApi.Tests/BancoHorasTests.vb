@@ -22,4 +22,18 @@ Public Class BancoHorasTests
         Assert.Equal({"O código da obra deve possuir no máximo 5 caracteres.", "O tipo de lançamento pode ser somente (0 - Crédito/ 1 - Débito)."},
                      texto.Split({vbCrLf}, StringSplitOptions.RemoveEmptyEntries))
     End Sub
+
+    ''' <summary>An entry posted after the 12th of its month passes the format check (the site's dates are day first) and is taken to the employee found by company, work and registration: the answer names the employee.</summary>
+    <Fact>
+    Public Sub LancamentoDoDiaVintePassaOFormatoEChegaAoFuncionario()
+        api.Permitir("FLMOVBANCOHORA")
+        api.Executar("INSERT INTO Pessoas (Cod_pes, Nome_pes) VALUES (7500, 'ANA DO BANCO')")
+        api.Executar("INSERT INTO CapacitacaoRH (Num_CapRH, CodPes_CapRH, Empresa_CapRH, Obra_CapRH, MatFunc_CapRH) VALUES (7501, 7500, 7500, 'BH750', '7500')")
+
+        Dim resposta = api.Cliente.PostAsync("api/v1/BancoHoras/LancarBancoHorasFuncionario", New StringContent(
+            "{""ListaBancoHoras"":[{""Empresa"":7500,""Obra"":""BH750"",""Tipo"":0,""Matricula"":7500,""MesFolha"":""01/05/2024""," &
+            """HorasMinutosLanc"":""02:30"",""DataLancamento"":""2024-05-20T08:00:00""}]}", Text.Encoding.UTF8, "application/json")).Result
+
+        Assert.StartsWith("Funcionário : 7500 - ANA DO BANCO" & vbCrLf & "Mês folha : 05/2024", resposta.Content.ReadAsStringAsync().Result)
+    End Sub
 End Class

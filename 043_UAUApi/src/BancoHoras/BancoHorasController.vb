@@ -66,7 +66,7 @@ Public Class BancoHorasController
             Else
                 ' The count of valid items must equal the total. One bad hour, payroll month or
                 ' posting date rejects the whole batch before anything is recorded.
-                If request.ListaBancoHoras.FindAll(Function(x) Gerbancohoras.HoraValida(x.HorasMinutosLanc) And IsDate(x.MesFolha) And IsDate((x.DataLancamento.ToString("MM/dd/yyyy hh:mm")))).Count <> request.ListaBancoHoras.Count Then
+                If request.ListaBancoHoras.FindAll(Function(x) Gerbancohoras.HoraValida(x.HorasMinutosLanc) And IsDate(x.MesFolha) And IsDate((x.DataLancamento.ToString("dd/MM/yyyy hh:mm")))).Count <> request.ListaBancoHoras.Count Then
                     ResultadoOperacao.Mensagem = "Formato inválido para lançamento de horas." & vbCrLf &
                                                  "Horas: HH:mm." & vbCrLf &
                                                  "Mês folha: dd/mm/aaaa." & vbCrLf &
