@@ -36,4 +36,75 @@ Public Class JanelasTests
         Rodar(programa, Path.Combine(programa, "VelraVio.exe"), "/EXEC:ALL")
         Assert.Contains("Exemplo.csproj /p:Configuration=Release", File.ReadAllText(Path.Combine(programa, "logCompiler", "Exemplo_tmp.txt")))
     End Sub
+
+    ''' <summary>
+    ''' A copy of VelraVio with four components of its own in Config.json: a C# project, a C# project of fixed version,
+    ''' a VB6 DLL and a VB6 module whose version constant stands in Versao.bas. The MSBuild and VB6 stand-ins build
+    ''' nothing, so each build the program starts ends in an error, which it writes to LogErros.txt.
+    ''' </summary>
+    Private Shared Function VelraVioComComponentes() As String
+        Dim programa = CopiarSaida("023_VelraVio", Path.Combine(PastaTemporaria(), "VelraVio"))
+        Dim config = File.ReadAllText(Path.Combine(programa, "Config.json")).Replace("""NomeConstVersaoBeta"": """"", """NomeConstVersaoBeta"": ""VersaoBeta""").Replace("""Componentes"": []",
+            """Componentes"": [{""NomeComando"": ""Exemplo"", ""Tipo"": ""CSharp"", ""Projeto"": ""Exemplo/Exemplo.csproj"", ""Saida"": ""Exemplo/saida.dll""}," &
+            "{""NomeComando"": ""Fixo"", ""Tipo"": ""CSharp"", ""Projeto"": ""Fixo/Fixo.csproj"", ""Saida"": ""Fixo/saida.dll"", ""VersaoFixa"": ""3.0.0.0""}," &
+            "{""NomeComando"": ""Comp6"", ""Tipo"": ""DLL"", ""Projeto"": ""Comp6/Comp6.vbp"", ""Saida"": ""Comp6/Comp6.dll""}," &
+            "{""NomeComando"": ""Mod1"", ""Tipo"": ""Modulo"", ""Projeto"": ""Mod1/Mod1.vbp"", ""Saida"": ""Mod1/Mod1.exe"", ""Constante"": ""VersaoMod1""}]")
+        File.WriteAllText(Path.Combine(programa, "Config.json"), config)
+        For Each projeto In {"Exemplo", "Fixo"}
+            Directory.CreateDirectory(Path.Combine(programa, projeto))
+            File.WriteAllText(Path.Combine(programa, projeto, projeto & ".csproj"), "<Project />")
+            ' The program joins the project's folder and "Properties\AssemblyInfo.cs": one file of that name here.
+            File.WriteAllText(Path.Combine(programa, projeto, "Properties\AssemblyInfo.cs"),
+                "[assembly: AssemblyVersion(""1.0.0.0"")]" & vbCrLf & "[assembly: AssemblyFileVersion(""1.0.0.0"")]" & vbCrLf)
+        Next
+        For Each projeto In {"Comp6", "Mod1"}
+            Directory.CreateDirectory(Path.Combine(programa, projeto))
+            File.WriteAllText(Path.Combine(programa, projeto, projeto & ".vbp"), "MajorVer=1" & vbCrLf & "MinorVer=0" & vbCrLf & "RevisionVer=5" & vbCrLf)
+        Next
+        File.WriteAllText(Path.Combine(programa, "Versao.bas"), "Public Const VersaoBeta As Boolean = False" & vbCrLf & "Public Const VersaoMod1 = ""1.0.5""" & vbCrLf)
+        Return programa
+    End Function
+
+    <Fact>
+    Public Sub VelraVio_EXEC_de_um_componente_com_VERSAO_e_DEBUG()
+        Dim programa = VelraVioComComponentes()
+        Rodar(programa, Path.Combine(programa, "VelraVio.exe"), "/EXEC:Exemplo;VERSAO:2.3.4.5 /DEBUG")
+        Assert.Contains("AssemblyFileVersion(""2.3.4.5"")", File.ReadAllText(Path.Combine(programa, "Exemplo", "Properties\AssemblyInfo.cs")))
+        Assert.Contains("Exemplo.csproj /p:Configuration=Debug", File.ReadAllText(Path.Combine(programa, "logCompiler", "Exemplo_tmp.txt")))
+        Assert.False(File.Exists(Path.Combine(programa, "logCompiler", "Fixo_tmp.txt")))
+    End Sub
+
+    <Fact>
+    Public Sub VelraVio_EXEC_NET_e_EXEC_FIX_separam_os_componentes_de_versao_fixa()
+        Dim programa = VelraVioComComponentes()
+        ' NET takes the next version of each .NET component whose version is not fixed.
+        Rodar(programa, Path.Combine(programa, "VelraVio.exe"), "/EXEC:NET")
+        Assert.Contains("AssemblyFileVersion(""1.0.0.1"")", File.ReadAllText(Path.Combine(programa, "Exemplo", "Properties\AssemblyInfo.cs")))
+        Assert.False(File.Exists(Path.Combine(programa, "logCompiler", "Fixo_tmp.txt")))
+        ' FIX builds only those of fixed version, with the version Config.json fixes.
+        Rodar(programa, Path.Combine(programa, "VelraVio.exe"), "/EXEC:FIX")
+        Assert.Contains("AssemblyFileVersion(""3.0.0.0"")", File.ReadAllText(Path.Combine(programa, "Fixo", "Properties\AssemblyInfo.cs")))
+        Assert.Contains("Fixo.csproj /p:Configuration=Release", File.ReadAllText(Path.Combine(programa, "logCompiler", "Fixo_tmp.txt")))
+    End Sub
+
+    <Fact>
+    Public Sub VelraVio_EXEC_VB6_da_a_proxima_versao_ao_componente_e_chama_o_VB6()
+        Dim programa = VelraVioComComponentes()
+        Rodar(programa, Path.Combine(programa, "VelraVio.exe"), "/EXEC:VB6")
+        Assert.Contains("RevisionVer=6", File.ReadAllText(Path.Combine(programa, "Comp6", "Comp6.vbp")))
+        Assert.Contains("RevisionVer=5", File.ReadAllText(Path.Combine(programa, "Mod1", "Mod1.vbp")))
+        ' The VB6 stand-in writes no build log, which the program reads as a failed build.
+        Assert.Contains("Ocorreu um erro ao compilar o Comp6.", File.ReadAllText(Path.Combine(programa, "LogErros.txt")))
+    End Sub
+
+    <Fact>
+    Public Sub VelraVio_EXEC_MOD_com_BETA_atualiza_o_Versao_bas()
+        Dim programa = VelraVioComComponentes()
+        Rodar(programa, Path.Combine(programa, "VelraVio.exe"), "/EXEC:MOD /BETA")
+        Assert.Contains("RevisionVer=6", File.ReadAllText(Path.Combine(programa, "Mod1", "Mod1.vbp")))
+        Dim versao = File.ReadAllText(Path.Combine(programa, "Versao.bas"))
+        Assert.Contains("Public Const VersaoBeta As Boolean = True", versao)
+        Assert.Contains("Public Const VersaoMod1 = ""01.00.06""", versao)
+        Assert.Contains("Ocorreu um erro ao compilar o Mod1.", File.ReadAllText(Path.Combine(programa, "LogErros.txt")))
+    End Sub
 End Class
