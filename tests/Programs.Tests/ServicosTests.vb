@@ -1,7 +1,7 @@
 Imports System.ServiceModel
 Imports UAUWeb_Configurador
 
-''' <summary>GerModulosSvc's update services and UauWebSER's timed job, through the configurator's own client classes.</summary>
+''' <summary>GerModulosSvc's update and copy services and UauWebSER's timed job, through the configurator's own client classes.</summary>
 Public Class ServicosTests
 
     Shared Sub New()
@@ -30,6 +30,26 @@ Public Class ServicosTests
             Dim erro = Assert.Throws(Of FaultException(Of ExceptionDetail))(Function() servico.IniciarAtualizacao("/UPDATEINFOUAU /PO=orig /P=dest /FInfoUau.uau"))
             Assert.StartsWith("Não foi possível realizar a atualização.", erro.Message)
             canal.Abort()
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub GerModulosSvc_RegUAUComp_copia_o_arquivo_para_a_pasta_do_servico()
+        Using New Servico("063_part", "GerModulosSvc.exe", 8731)
+            Dim canal As New DuplexChannelFactory(Of IRegUAUComp)(New GerModulosCallBack(), New NetTcpBinding(SecurityMode.None),
+                                                                    New EndpointAddress("net.tcp://localhost:8731/GerModulosSvc/RegUAUComp"))
+            Dim nome = "copia-" & Guid.NewGuid().ToString("N") & ".txt"
+            Dim origem = Path.Combine(PastaTemporaria(), nome)
+            File.WriteAllText(origem, "conteudo")
+            canal.CreateChannel().CopiarArquivo(origem)
+            canal.Abort()
+            ' The service joins its folder and the name with "": on Linux that names one file beside the folder.
+            Dim copia = Saida("063_part") & "\" & nome
+            Try
+                Assert.Equal("conteudo", File.ReadAllText(copia))
+            Finally
+                File.Delete(copia)
+            End Try
         End Using
     End Sub
 
