@@ -29,6 +29,7 @@ Public Class ServicosTests
             ' No InfoUau stands in the service's folder: the service reports the failed copy back as a fault.
             Dim erro = Assert.Throws(Of FaultException(Of ExceptionDetail))(Function() servico.IniciarAtualizacao("/UPDATEINFOUAU /PO=orig /P=dest /FInfoUau.uau"))
             Assert.StartsWith("Não foi possível realizar a atualização.", erro.Message)
+            Assert.StartsWith("Ocorreu erro ao atualizar o InfoUau.", servico.ObterResultadoAtualizacao())
             canal.Abort()
         End Using
     End Sub
