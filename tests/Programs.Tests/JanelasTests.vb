@@ -107,4 +107,13 @@ Public Class JanelasTests
         Assert.Contains("Public Const VersaoMod1 = ""01.00.06""", versao)
         Assert.Contains("Ocorreu um erro ao compilar o Mod1.", File.ReadAllText(Path.Combine(programa, "LogErros.txt")))
     End Sub
+
+    <Fact>
+    Public Sub VelraVio_interrogacao_mostra_a_legenda_e_nao_compila()
+        Dim programa = VelraVioComComponentes()
+        ' The legend goes to the output and to a message box, which the program waits on before it ends.
+        Dim saidaTexto = Rodar(programa, Path.Combine(programa, "VelraVio.exe"), "/?", ateEscrever:="/EXEC:{nome componentes}")
+        Assert.Contains("APRESENTAÇÃO DE USO POR LINHAS DE COMANDO", saidaTexto)
+        Assert.False(Directory.Exists(Path.Combine(programa, "logCompiler")))
+    End Sub
 End Class

@@ -77,8 +77,8 @@ Public Module Programas
     End Sub
 
     ''' <summary>Runs a program with mono in a folder and returns what it wrote; it is ended after the time given, or
-    ''' as soon as <paramref name="ate"/> holds.</summary>
-    Public Function Rodar(pasta As String, programa As String, argumentos As String, Optional segundos As Integer = 60, Optional caminho As String = Nothing, Optional ate As Func(Of Boolean) = Nothing) As String
+    ''' as soon as <paramref name="ate"/> holds or it has written <paramref name="ateEscrever"/>.</summary>
+    Public Function Rodar(pasta As String, programa As String, argumentos As String, Optional segundos As Integer = 60, Optional caminho As String = Nothing, Optional ate As Func(Of Boolean) = Nothing, Optional ateEscrever As String = Nothing) As String
         Dim info As New ProcessStartInfo("mono", """" & programa & """ " & argumentos) With {
             .UseShellExecute = False, .WorkingDirectory = pasta, .RedirectStandardOutput = True, .RedirectStandardError = True}
         If caminho IsNot Nothing Then info.EnvironmentVariables("PATH") = caminho & ":" & Environment.GetEnvironmentVariable("PATH")
@@ -89,8 +89,13 @@ Public Module Programas
             processo.Start()
             processo.BeginOutputReadLine()
             processo.BeginErrorReadLine()
+            Dim escreveu = Function()
+                               SyncLock saidaTexto
+                                   Return ateEscrever IsNot Nothing AndAlso saidaTexto.ToString().Contains(ateEscrever)
+                               End SyncLock
+                           End Function
             Dim fim = DateTime.Now.AddSeconds(segundos)
-            Do Until processo.WaitForExit(500) OrElse DateTime.Now > fim OrElse (ate IsNot Nothing AndAlso ate())
+            Do Until processo.WaitForExit(500) OrElse DateTime.Now > fim OrElse (ate IsNot Nothing AndAlso ate()) OrElse escreveu()
             Loop
             If Not processo.HasExited Then processo.Kill()
             processo.WaitForExit()
