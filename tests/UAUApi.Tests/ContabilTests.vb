@@ -24,4 +24,50 @@ Public Class ContabilTests
         Assert.Equal({"1.1 D 50 03/2024", "1.1 C 15 02/2024"}, JArray.Parse(texto).Select(
             Function(s) $"{s("Conta")} {s("CreditoDebito")} {CDec(s("Valor"))} {CDate(s("Mes")):MM/yyyy}"))
     End Sub
+
+    ''' <summary>
+    ''' The accounts of the chart a company uses in a year, by account or description pattern (either may match when both
+    ''' are given) and no more than the limit asked; accounts of the chart's other years are left out.
+    ''' </summary>
+    <Fact>
+    Public Sub ContasContabeisDaEmpresaNoAno()
+        api.Executar("INSERT INTO MascaraGeralEmpresa (Empresa_mge, Ano_mge, NumMsc_mge, DataCad_mge) VALUES (13000, 2024, 13000, '2024-01-05'), (13000, 2023, 13000, '2023-01-05')")
+        api.Executar("INSERT INTO PlanoContas (NumMsc_plc, Conta_plc, Ano_plc, Desc_plc, ResCnt_plc) VALUES (13000, '1', 2024, 'Ativo', 'ATV'), (13000, '1.1', 2024, 'Circulante', 'CIRC'), " &
+                     "(13000, '2', 2024, 'Passivo', 'PAS'), (13000, '1.2', 2023, 'Antiga', 'ANT')")
+
+        Dim contas = JArray.Parse(api.Postar("Contabil/ConsultarContasContabeis", "{""Empresa"":13000,""Ano"":2024,""Conta"":""1%"",""LimitarRetornoEm"":10}"))
+        Assert.Equal({"13000 2024 1 Ativo ATV 05/01/2024", "13000 2024 1.1 Circulante CIRC 05/01/2024"},
+                     contas.Select(Function(c) $"{c("Empresa")} {c("Ano")} {c("Conta")} {c("DescricaoConta")} {c("ResumoFiscal")} {CDate(c("DataCadastro")):dd/MM/yyyy}").OrderBy(Function(c) c))
+
+        Dim porContaOuDescricao = JArray.Parse(api.Postar("Contabil/ConsultarContasContabeis", "{""Empresa"":13000,""Ano"":2024,""Conta"":""2%"",""DescricaoConta"":""Circ%"",""LimitarRetornoEm"":10}"))
+        Assert.Equal({"1.1", "2"}, porContaOuDescricao.Select(Function(c) CStr(c("Conta"))).OrderBy(Function(c) c))
+
+        Assert.Single(JArray.Parse(api.Postar("Contabil/ConsultarContasContabeis", "{""Empresa"":13000,""Ano"":2024,""LimitarRetornoEm"":1}")))
+    End Sub
+
+    ''' <summary>The standard entry descriptions of the universal type (0) and of type 1; other types are left out.</summary>
+    <Fact>
+    Public Sub HistoricoPadraoUniversalEDoTipoUm()
+        api.Executar("INSERT INTO HistoricoPadrao (Codigo_cger, Desc_cger, Tipo_cger) VALUES ('H13000', 'Universal', 0), ('H13001', 'Contabil', 1), ('H13002', 'Outro tipo', 2)")
+
+        Dim historicos = JArray.Parse(api.Postar("Contabil/ConsultarHistoricoPadrao", "{}"))
+
+        Assert.Equal({"H13000 Universal", "H13001 Contabil"}, historicos.Select(Function(h) $"{h("Codigo")} {h("Descricao")}").
+                     Where(Function(h) h.StartsWith("H130")).OrderBy(Function(h) h))
+    End Sub
+
+    ''' <summary>
+    ''' The categories of financial movements: the mobile list has the active ones only; the list by status has those of
+    ''' the status asked (0 active, 1 inactive), or all for any other status.
+    ''' </summary>
+    <Fact>
+    Public Sub CategoriasDeMovimentacaoFinanceiraPorStatus()
+        api.Executar("INSERT INTO CategoriasDeMovFin (Codigo_cmf, Desc_cmf, AtInat_cmf) VALUES ('13000', 'Ativa', 0), ('13001', 'Inativa', 1)")
+        Dim nossas = Function(texto As String) JArray.Parse(texto).Where(Function(c) CStr(c("Codigo")).StartsWith("1300")).
+            Select(Function(c) $"{c("Codigo")} {c("Descricao")} {c("Status")}").OrderBy(Function(c) c).ToArray()
+
+        Assert.Equal({"13000 Ativa 0"}, nossas(api.Postar("Contabil/ConsultarCategMovFinan", "{}")))
+        Assert.Equal({"13001 Inativa 1"}, nossas(api.Postar("Contabil/ListarCategMovFinanPorStatus", "{""Status"":1}")))
+        Assert.Equal({"13000 Ativa 0", "13001 Inativa 1"}, nossas(api.Postar("Contabil/ListarCategMovFinanPorStatus", "{""Status"":2}")))
+    End Sub
 End Class
