@@ -87,4 +87,23 @@ Public Class RelatorioContabilTests
         Dim balanco = Linhas(api.Postar("RelatorioContabil/ConsultarBalanco", "{""ano_fiscal"":2024,""numero_mascara"":13030}"))
         Assert.Equal({"1 True"}, balanco.Select(Function(b) $"{b("GrupoAtivoPassivo_bal")} {b("BalancoPersonalizado_bal")}"))
     End Sub
+
+    ''' <summary>
+    ''' A balance sheet whose chosen accounts do not add up to the total of its group is told apart: the assets' chosen
+    ''' account leaves out another one, the liabilities' chosen account holds the whole total.
+    ''' </summary>
+    <Fact>
+    Public Sub ValorDoBalancoDiferenteDoTotalDoAtivo()
+        api.Executar("INSERT INTO PlanoContas (NumMsc_plc, Conta_plc, Ano_plc, Desc_plc) VALUES (13040, '1', 2024, 'Ativo'), (13040, '1.1', 2024, 'Caixa'), " &
+                     "(13040, '1.2', 2024, 'Bancos'), (13040, '2', 2024, 'Passivo'), (13040, '2.1', 2024, 'Fornecedores')")
+        api.Executar("INSERT INTO LancFiscal (Empresa_lf, Num_lf, NumMsc_lf, Ano_lf, Data_lf, Conta_lf, Acao_lf, Valor_lf) VALUES " &
+                     "(13040, 1, 13040, 2024, '2024-03-10', '1.1', 'D', 100), (13040, 2, 13040, 2024, '2024-04-10', '1.2', 'D', 50), (13040, 3, 13040, 2024, '2024-04-10', '2.1', 'C', 150)")
+        api.Executar("INSERT INTO Balanco (NumMsc_bal, Ano_bal, Tipo_bal, GrupoAtivoPassivo_bal, BalancoPersonalizado_bal) VALUES (13040, 2024, 1, '1', 0), (13040, 2024, 2, '2', 0)")
+        api.Executar("INSERT INTO BalancoGrupo (NumMsc_balg, Ano_balg, Tipo_balg, Grupo_balg, Desc_balg) VALUES (13040, 2024, 1, 'G1', 'Circulante'), (13040, 2024, 2, 'G2', 'Circulante')")
+        api.Executar("INSERT INTO BalancoConta (NumMsc_balc, Ano_balc, Tipo_balc, Grupo_balc, Conta_balc) VALUES (13040, 2024, 1, 'G1', '1.1'), (13040, 2024, 2, 'G2', '2.1')")
+
+        Dim resultado = CStr(JToken.Parse(api.Postar("RelatorioContabil/ValidarValorDoBalanco", "{""ano_fiscal"":2024,""numero_mascara"":13040,""empresas"":""13040"",""mes"":12,""tipode_balanco"":0}")))
+
+        Assert.Equal("* O somatório das contas do ativo selecionadas (-100,00) está diferente do valor total do ativo (-150,00)." & vbCrLf, resultado)
+    End Sub
 End Class
