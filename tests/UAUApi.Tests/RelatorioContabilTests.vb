@@ -106,4 +106,22 @@ Public Class RelatorioContabilTests
 
         Assert.Equal("* O somatório das contas do ativo selecionadas (-100,00) está diferente do valor total do ativo (-150,00)." & vbCrLf, resultado)
     End Sub
+
+    ''' <summary>
+    ''' The balance sheet of a group by the chart: the group's account and the summary accounts under it with their balance
+    ''' at the year's end (entries of the accounts under each counted), those with no balance left out but the group's own.
+    ''' </summary>
+    <Fact>
+    Public Sub BalancoPatrimonialDoGrupoPeloPlanoDeContas()
+        api.Executar("INSERT INTO Balanco (NumMsc_bal, Ano_bal, Tipo_bal, GrupoAtivoPassivo_bal, BalancoPersonalizado_bal) VALUES (13060, 2024, 1, '1', 0)")
+        api.Executar("INSERT INTO PlanoContas (NumMsc_plc, Conta_plc, Ano_plc, Desc_plc, ResCnt_plc, Tipo_plc) VALUES (13060, '1', 2024, 'Ativo', '-1', 0), " &
+                     "(13060, '1.1', 2024, 'Caixa', '-1', 1), (13060, '1.2', 2024, 'Bancos', '-1', 1), (13060, '1.3', 2024, 'Outros', 'OUT', 1), (13060, '2', 2024, 'Passivo', '-1', 0)")
+        api.Executar("INSERT INTO LancFiscal (Empresa_lf, Num_lf, NumMsc_lf, Ano_lf, Data_lf, Conta_lf, Acao_lf, Valor_lf) VALUES " &
+                     "(13060, 1, 13060, 2024, '2024-03-10', '1.1', 'D', 100), (13060, 2, 13060, 2024, '2024-04-10', '1.3', 'D', 30), (13060, 3, 13060, 2024, '2024-04-10', '2', 'C', 130)")
+
+        Dim contas = Linhas(api.Postar("RelatorioContabil/ConsultarDadosBalancoPatrimonial", "{""ano_fiscal"":2024,""numero_mascara"":13060,""empresas"":""13060"",""tipo_fechamento"":0," &
+                                        """configura_manual"":false,""grupo"":""1"",""tipo_lancamento"":0,""mes"":12}"))
+
+        Assert.Equal({"1 Ativo -130", "1.1 Caixa -100"}, contas.Select(Function(c) $"{c("Conta")} {c("Descricao")} {CDec(c("Saldo"))}"))
+    End Sub
 End Class
