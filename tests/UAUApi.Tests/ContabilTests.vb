@@ -31,18 +31,18 @@ Public Class ContabilTests
     ''' </summary>
     <Fact>
     Public Sub ContasContabeisDaEmpresaNoAno()
-        api.Executar("INSERT INTO MascaraGeralEmpresa (Empresa_mge, Ano_mge, NumMsc_mge, DataCad_mge) VALUES (13000, 2024, 13000, '2024-01-05'), (13000, 2023, 13000, '2023-01-05')")
-        api.Executar("INSERT INTO PlanoContas (NumMsc_plc, Conta_plc, Ano_plc, Desc_plc, ResCnt_plc) VALUES (13000, '1', 2024, 'Ativo', 'ATV'), (13000, '1.1', 2024, 'Circulante', 'CIRC'), " &
-                     "(13000, '2', 2024, 'Passivo', 'PAS'), (13000, '1.2', 2023, 'Antiga', 'ANT')")
+        api.Executar("INSERT INTO MascaraGeralEmpresa (Empresa_mge, Ano_mge, NumMsc_mge, DataCad_mge) VALUES (13100, 2024, 13100, '2024-01-05'), (13100, 2023, 13100, '2023-01-05')")
+        api.Executar("INSERT INTO PlanoContas (NumMsc_plc, Conta_plc, Ano_plc, Desc_plc, ResCnt_plc) VALUES (13100, '1', 2024, 'Ativo', 'ATV'), (13100, '1.1', 2024, 'Circulante', 'CIRC'), " &
+                     "(13100, '2', 2024, 'Passivo', 'PAS'), (13100, '1.2', 2023, 'Antiga', 'ANT')")
 
-        Dim contas = JArray.Parse(api.Postar("Contabil/ConsultarContasContabeis", "{""Empresa"":13000,""Ano"":2024,""Conta"":""1%"",""LimitarRetornoEm"":10}"))
-        Assert.Equal({"13000 2024 1 Ativo ATV 05/01/2024", "13000 2024 1.1 Circulante CIRC 05/01/2024"},
+        Dim contas = JArray.Parse(api.Postar("Contabil/ConsultarContasContabeis", "{""Empresa"":13100,""Ano"":2024,""Conta"":""1%"",""LimitarRetornoEm"":10}"))
+        Assert.Equal({"13100 2024 1 Ativo ATV 05/01/2024", "13100 2024 1.1 Circulante CIRC 05/01/2024"},
                      contas.Select(Function(c) $"{c("Empresa")} {c("Ano")} {c("Conta")} {c("DescricaoConta")} {c("ResumoFiscal")} {CDate(c("DataCadastro")):dd/MM/yyyy}").OrderBy(Function(c) c))
 
-        Dim porContaOuDescricao = JArray.Parse(api.Postar("Contabil/ConsultarContasContabeis", "{""Empresa"":13000,""Ano"":2024,""Conta"":""2%"",""DescricaoConta"":""Circ%"",""LimitarRetornoEm"":10}"))
+        Dim porContaOuDescricao = JArray.Parse(api.Postar("Contabil/ConsultarContasContabeis", "{""Empresa"":13100,""Ano"":2024,""Conta"":""2%"",""DescricaoConta"":""Circ%"",""LimitarRetornoEm"":10}"))
         Assert.Equal({"1.1", "2"}, porContaOuDescricao.Select(Function(c) CStr(c("Conta"))).OrderBy(Function(c) c))
 
-        Assert.Single(JArray.Parse(api.Postar("Contabil/ConsultarContasContabeis", "{""Empresa"":13000,""Ano"":2024,""LimitarRetornoEm"":1}")))
+        Assert.Single(JArray.Parse(api.Postar("Contabil/ConsultarContasContabeis", "{""Empresa"":13100,""Ano"":2024,""LimitarRetornoEm"":1}")))
     End Sub
 
     ''' <summary>The standard entry descriptions of the universal type (0) and of type 1; other types are left out.</summary>
@@ -53,7 +53,7 @@ Public Class ContabilTests
         Dim historicos = JArray.Parse(api.Postar("Contabil/ConsultarHistoricoPadrao", "{}"))
 
         Assert.Equal({"H13000 Universal", "H13001 Contabil"}, historicos.Select(Function(h) $"{h("Codigo")} {h("Descricao")}").
-                     Where(Function(h) h.StartsWith("H130")).OrderBy(Function(h) h))
+                     Where(Function(h) {"H13000", "H13001", "H13002"}.Contains(h.Split(" "c)(0))).OrderBy(Function(h) h))
     End Sub
 
     ''' <summary>
@@ -63,7 +63,7 @@ Public Class ContabilTests
     <Fact>
     Public Sub CategoriasDeMovimentacaoFinanceiraPorStatus()
         api.Executar("INSERT INTO CategoriasDeMovFin (Codigo_cmf, Desc_cmf, AtInat_cmf) VALUES ('13000', 'Ativa', 0), ('13001', 'Inativa', 1)")
-        Dim nossas = Function(texto As String) JArray.Parse(texto).Where(Function(c) CStr(c("Codigo")).StartsWith("1300")).
+        Dim nossas = Function(texto As String) JArray.Parse(texto).Where(Function(c) {"13000", "13001"}.Contains(CStr(c("Codigo")))).
             Select(Function(c) $"{c("Codigo")} {c("Descricao")} {c("Status")}").OrderBy(Function(c) c).ToArray()
 
         Assert.Equal({"13000 Ativa 0"}, nossas(api.Postar("Contabil/ConsultarCategMovFinan", "{}")))

@@ -62,12 +62,13 @@ Public Class FinanceiroTests
                      "(13000, 246, '30', 'Titulos ABC', 0), (13001, 246, '5', 'TED', 0), (13002, 246, '99', 'Fora do catalogo', 0)")
         api.Executar("INSERT INTO TipoFormaPagamentoEletronico (Numtpe_tfpe, Numfpe_tfpe) VALUES (13000, 13000), (13001, 13001), (13002, 13002)")
 
+        Dim nossos = {"T13000", "T13001", "T13002"}
         Dim tipos = JArray.Parse(api.Postar("Financeiro/ConsultarTiposPagamento", "{""Banco"":""246""}"))
-        Assert.Equal({"T13000 Titulos 2", "T13001 TED 0"}, tipos.Where(Function(t) CStr(t("TipoPgtoEletronico")).StartsWith("T13")).
+        Assert.Equal({"T13000 Titulos 2", "T13001 TED 0"}, tipos.Where(Function(t) nossos.Contains(CStr(t("TipoPgtoEletronico")))).
                      Select(Function(t) $"{t("TipoPgtoEletronico")} {t("Descricao")} {t("Tipo")}"))
 
         Dim doGrupo = JArray.Parse(api.Postar("Financeiro/ConsultarTiposPagamento", "{""CodigoTipo"":2,""Banco"":""246""}"))
-        Assert.Equal({"T13000"}, doGrupo.Select(Function(t) CStr(t("TipoPgtoEletronico"))).Where(Function(t) t.StartsWith("T13")))
+        Assert.Equal({"T13000"}, doGrupo.Select(Function(t) CStr(t("TipoPgtoEletronico"))).Where(Function(t) nossos.Contains(t)))
     End Sub
 
     ''' <summary>The default payment settings of a work for a bank: its emission type with each of its forms, lowest form first.</summary>
