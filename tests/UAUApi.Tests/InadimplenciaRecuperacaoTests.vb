@@ -20,4 +20,71 @@ Public Class InadimplenciaRecuperacaoTests
         Assert.True(codigo > 0)
         Assert.Equal(1, CInt(api.Executar($"SELECT NumParc_iep FROM InadimpRecup WHERE Num_iep = {codigo} AND Empresa_iep = 2003 AND Obra_iep = 'R2003' AND NumVend_iep = 2003")))
     End Sub
+
+    ''' <summary>
+    ''' A general stage saved with number 0 comes in under a new number, one saved with its number is changed; deleting
+    ''' one that has observations is refused (HaObs), one with none is deleted (Excluiu).
+    ''' </summary>
+    <Fact>
+    Public Sub EtapaGeralEGravadaAlteradaEExcluidaSemObservacoes()
+        api.Executar("INSERT INTO InadimpEtapaGeral (Num_ieg, DiasAtraso_ieg, TituloEtapa_ieg, Descr_ieg, UsrCad_ieg, DataCad_ieg, AtInat_ieg) VALUES " &
+                     "(10001, 10, 'Aviso', 'Enviar carta', '', '2024-01-01', 0), (10002, 20, 'Ligação', 'Ligar', '', '2024-01-01', 0), (10003, 40, 'Protesto', 'Protestar', '', '2024-01-01', 0)")
+        api.Executar("INSERT INTO InadimpEtapaGeralObs (NumIeg_igo, Num_igo, Obs_igo, DataCad_igo, UsrCad_igo) VALUES (10002, 1, 'Horário comercial', '2024-01-01', '')")
+
+        api.Postar("InadimplenciaRecuperacao/GravarEtapa", "{""numero_etapa"":0,""dias_atraso"":90,""titulo_etapa"":""Jurídico 10000"",""desc_etapa"":""Ação"",""ativo_inativo"":0}")
+        api.Postar("InadimplenciaRecuperacao/GravarEtapa", "{""numero_etapa"":10001,""dias_atraso"":15,""titulo_etapa"":""Aviso"",""desc_etapa"":""Enviar e-mail"",""ativo_inativo"":1}")
+
+        Assert.Equal(90, CInt(api.Executar("SELECT DiasAtraso_ieg FROM InadimpEtapaGeral WHERE TituloEtapa_ieg = 'Jurídico 10000' AND Num_ieg > 0")))
+        Assert.Equal("15 Enviar e-mail", api.Executar("SELECT CAST(DiasAtraso_ieg AS VARCHAR(5)) + ' ' + Descr_ieg FROM InadimpEtapaGeral WHERE Num_ieg = 10001"))
+        Assert.Equal("1", api.Postar("InadimplenciaRecuperacao/ExcluirEtapa", "{""numero_etapa"":10002}"))
+        Assert.Equal("0", api.Postar("InadimplenciaRecuperacao/ExcluirEtapa", "{""numero_etapa"":10003}"))
+        Assert.Equal(1, CInt(api.Executar("SELECT COUNT(*) FROM InadimpEtapaGeral WHERE Num_ieg IN (10002, 10003)")))
+    End Sub
+
+    ''' <summary>A general stage's new observation takes the number after the stage's last; deleting it by its two-part key removes it.</summary>
+    <Fact>
+    Public Sub ObservacaoDaEtapaGeralRecebeProximoNumeroEEExcluida()
+        api.Executar("INSERT INTO InadimpEtapaGeral (Num_ieg, DiasAtraso_ieg, TituloEtapa_ieg, Descr_ieg, UsrCad_ieg, DataCad_ieg, AtInat_ieg) VALUES (10004, 10, 'Aviso', 'Carta', '', '2024-01-01', 0)")
+        api.Executar("INSERT INTO InadimpEtapaGeralObs (NumIeg_igo, Num_igo, Obs_igo, DataCad_igo, UsrCad_igo) VALUES (10004, 1, 'Primeira', '2024-01-01', '')")
+
+        api.Postar("InadimplenciaRecuperacao/GravarObservacaoEtapa", "{""numero_obs"":0,""numero_etapa"":10004,""obs_etapa"":""Segunda"",""data_cadastro"":""2024-02-01""}")
+        Assert.Equal("Segunda", api.Executar("SELECT Obs_igo FROM InadimpEtapaGeralObs WHERE NumIeg_igo = 10004 AND Num_igo = 2"))
+
+        Assert.Equal("true", api.Postar("InadimplenciaRecuperacao/ExcluirObservacaoEtapa", "{""num_igo"":1,""num_ieg_igo"":10004}"))
+        Assert.Equal(2, CInt(api.Executar("SELECT SUM(Num_igo) FROM InadimpEtapaGeralObs WHERE NumIeg_igo = 10004")))
+    End Sub
+
+    ''' <summary>An active recovery is cancelled (status 2).</summary>
+    <Fact>
+    Public Sub RecuperacaoAtivaMudaDeStatus()
+        api.Executar("INSERT INTO InadimpRecup (Num_iep, Empresa_iep, Obra_iep, NumVend_iep, NumParc_iep, TipoPrc_iep, NumParcGer_iep, DataCad_iep, UsrCad_iep, Status_iep) VALUES (10010, 10000, 'R1000', 10010, 1, 'P', 1, '2024-01-01', '', 0)")
+
+        api.Postar("InadimplenciaRecuperacao/AlterarStatusRecuperacao", "{""codigo_recup"":10010,""status"":2}")
+        Assert.Equal(2, CInt(api.Executar("SELECT Status_iep FROM InadimpRecup WHERE Num_iep = 10010")))
+    End Sub
+
+    ''' <summary>
+    ''' A recovery's stage: saved new under the recovery's next number with the general stage's description, concluded,
+    ''' given an observation that keeps it from being deleted, and deleted once that observation is.
+    ''' </summary>
+    <Fact>
+    Public Sub EtapaDaRecuperacaoEGravadaConcluidaEExcluidaSemObservacoes()
+        api.Executar("INSERT INTO InadimpEtapaGeral (Num_ieg, DiasAtraso_ieg, TituloEtapa_ieg, Descr_ieg, UsrCad_ieg, DataCad_ieg, AtInat_ieg) VALUES (10005, 10, 'Aviso', 'Enviar carta', '', '2024-01-01', 0)")
+        api.Executar("INSERT INTO InadimpRecup (Num_iep, Empresa_iep, Obra_iep, NumVend_iep, NumParc_iep, TipoPrc_iep, NumParcGer_iep, DataCad_iep, UsrCad_iep, Status_iep) VALUES (10011, 10000, 'R1000', 10011, 1, 'P', 1, '2024-01-01', '', 0)")
+
+        Assert.Equal("1", api.Postar("InadimplenciaRecuperacao/GravarInadimpEtapa", "{""codigo_recup"":10011,""codigoetapa_recup"":0,""codigoetapa_geral"":10005," &
+                                     """data_inicio"":""2024-03-01"",""ativo_inativo"":0,""usuario_responsavel"":""ANA"",""pendente"":0}"))
+        Assert.Equal("Enviar carta ANA", api.Executar("SELECT Descr_ine + ' ' + UsrResp_ine FROM InadimpEtapa WHERE NumIep_ine = 10011 AND Num_ine = 1 AND NumIeg_ine = 10005"))
+
+        api.Postar("InadimplenciaRecuperacao/ConcluirEtapaAtiva", "{""codigo_recup"":10011}")
+        Assert.Equal(1, CInt(api.Executar("SELECT AtInat_ine FROM InadimpEtapa WHERE NumIep_ine = 10011 AND Num_ine = 1 AND DataFim_ine IS NOT NULL")))
+
+        api.Postar("InadimplenciaRecuperacao/GravarObservacaoEtapaRecup", "{""codigo_recup"":10011,""codigoetapa_recup"":1,""codigoobsetapa_recup"":0,""observacao"":""Cliente avisado""}")
+        Assert.Equal("Cliente avisado", api.Executar("SELECT Obs_ino FROM InadimpEtapaObs WHERE NumIep_ino = 10011 AND NumIne_ino = 1 AND Num_ino = 1"))
+        Assert.Equal("false", api.Postar("InadimplenciaRecuperacao/ExcluirInadimpEtapa", "{""codigo_etapa"":1,""codigo_recup"":10011}"))
+
+        Assert.Equal("true", api.Postar("InadimplenciaRecuperacao/ExcluirObservacaoEtapaRecup", "{""num_iep_ino"":10011,""num_ine_ino"":1,""num_ino"":1}"))
+        Assert.Equal("true", api.Postar("InadimplenciaRecuperacao/ExcluirInadimpEtapa", "{""codigo_etapa"":1,""codigo_recup"":10011}"))
+        Assert.Equal(0, CInt(api.Executar("SELECT COUNT(*) FROM InadimpEtapa WHERE NumIep_ine = 10011")))
+    End Sub
 End Class
