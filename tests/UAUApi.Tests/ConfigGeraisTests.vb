@@ -14,4 +14,47 @@ Public Class ConfigGeraisTests
         Dim informacoes = JArray.Parse(api.Postar("ConfigGerais/InformacoesServidor", "{}"))
         Assert.StartsWith("Microsoft SQL Server", CStr(informacoes.Last))
     End Sub
+
+    ''' <summary>A general setting is put in when it is missing and its value changed when it is there.</summary>
+    <Fact>
+    Public Sub ConfiguracaoGeralEIncluidaEDepoisAlterada()
+        api.Postar("ConfigGerais/GravarConfigGeral", "{""strItem"":""T10000"",""strConfiguracao"":""WPrazo"",""strValor"":""30""}")
+        Assert.Equal("30", api.Executar("SELECT Valor_cfg FROM ConfigGerais WHERE Item_cfg = 'T10000' AND Configuracao_cfg = 'WPrazo'"))
+
+        api.Postar("ConfigGerais/GravarConfigGeral", "{""strItem"":""T10000"",""strConfiguracao"":""WPrazo"",""strValor"":""45""}")
+        Assert.Equal("45", api.Executar("SELECT Valor_cfg FROM ConfigGerais WHERE Item_cfg = 'T10000' AND Configuracao_cfg = 'WPrazo'"))
+    End Sub
+
+    ''' <summary>A user's failed sign-in count is kept in the user's settings.</summary>
+    <Fact>
+    Public Sub TentativasDeLogonFicamNaConfiguracaoDoUsuario()
+        api.Postar("ConfigGerais/GravarTentativasLogon", "{""usuario"":""U10000"",""num_tentativas"":3}")
+        Assert.Equal("3", api.Executar("SELECT Valor_cfg FROM ConfigUsuarios WHERE Usuario_cfg = 'U10000' AND Configuracao_cfg = 'WTentativasLogon'"))
+    End Sub
+
+    ''' <summary>
+    ''' The BI counter starts at 1 and goes up by one each time; the BI terms, once accepted, are answered as accepted.
+    ''' </summary>
+    <Fact>
+    Public Sub ContadorDoBISobeETermoAceitoEConsultado()
+        api.Postar("ConfigGerais/UpdateConfigUsuario", "{""Tipo"":0,""UsuarioUAU"":""U10001""}")
+        api.Postar("ConfigGerais/UpdateConfigUsuario", "{""Tipo"":0,""UsuarioUAU"":""U10001""}")
+        Assert.Equal("2", api.Executar("SELECT Valor_cfg FROM ConfigUsuarios WHERE Usuario_cfg = 'U10001' AND Configuracao_cfg = 'ContadorBIUAU'"))
+
+        Assert.Equal("false", api.Postar("ConfigGerais/UpdateConfigUsuario", "{""Tipo"":1,""UsuarioUAU"":""U10001"",""TermoBIUAU"":true}"))
+        api.Postar("ConfigGerais/UpdateConfigUsuario", "{""Tipo"":1,""UsuarioUAU"":""U10001"",""AceitarTermoBIUAU"":true}")
+        Assert.Equal("true", api.Postar("ConfigGerais/UpdateConfigUsuario", "{""Tipo"":1,""UsuarioUAU"":""U10001"",""TermoBIUAU"":true}"))
+    End Sub
+
+    ''' <summary>A user's BI sign-in is kept ciphered and comes back deciphered; deleting it leaves the user with none.</summary>
+    <Fact>
+    Public Sub AcessoAoBIEGuardadoCifradoEDevolvido()
+        api.Postar("ConfigGerais/ConfigUserBIUAU", "{""UsuarioUAU"":""U10002"",""UsuarioBI"":""bia"",""SenhaBI"":""s3nh4""}")
+        Assert.DoesNotContain("s3nh4", CStr(api.Executar("SELECT Valor_cfg FROM ConfigUsuarios WHERE Usuario_cfg = 'U10002' AND Configuracao_cfg = 'BIUAU'")))
+        Dim acesso = JObject.Parse(JToken.Parse(api.Postar("ConfigGerais/RetornarConfigUsuario", "{""UsuarioUAU"":""U10002""}")).Value(Of String)())
+        Assert.Equal("bia s3nh4", $"{acesso("username")} {acesso("password")}")
+
+        api.Postar("ConfigGerais/ConfigUserBIUAU", "{""UsuarioUAU"":""U10002"",""UsuarioBI"":""bia"",""SenhaBI"":""s3nh4"",""Excluir"":true}")
+        Assert.Equal("false", api.Postar("ConfigGerais/RetornarConfigUsuario", "{""UsuarioUAU"":""U10002""}"))
+    End Sub
 End Class
