@@ -1,3 +1,5 @@
+Imports System.Text
+
 <Collection("Api")>
 Public Class SegurancaTests
     Private ReadOnly api As ApiFixture
@@ -16,5 +18,24 @@ Public Class SegurancaTests
             "{""programa"":""P8130"",""permissao_solicitada"":" & direito & ",""usuario"":""U8130""}"))
         Assert.True(tem(8))
         Assert.False(tem(32))
+    End Sub
+
+    ''' <summary>
+    ''' A user's new password is kept ciphered with today as its last change; one equal to the login is refused and
+    ''' leaves the password as it was.
+    ''' </summary>
+    <Fact>
+    Public Sub SenhaNovaEGuardadaCifradaESenhaIgualAoLoginERecusada()
+        api.Executar("INSERT INTO Usuarios (Login_usr, Nome_usr, Senha_usr, Status_usr) VALUES ('U10020', 'Ana 10020', 'antiga', 0)")
+
+        api.Postar("Seguranca/AlterarSenha", "{""usuario"":""U10020"",""senha"":""Casa2024""}")
+        Dim cifrada = CStr(api.Executar("SELECT Senha_usr FROM Usuarios WHERE Login_usr = 'U10020'"))
+        Assert.NotEqual("antiga", cifrada)
+        Assert.NotEqual("Casa2024", cifrada)
+        Assert.Equal(Date.Today.ToString("yyyy-MM-dd"), api.Executar("SELECT Valor_cfg FROM ConfigUsuarios WHERE Usuario_cfg = 'U10020' AND Configuracao_cfg = 'WDataUltAltSenha'"))
+
+        Dim recusada = api.Cliente.PostAsync("api/v1/Seguranca/AlterarSenha", New StringContent("{""usuario"":""U10020"",""senha"":""u10020""}", Encoding.UTF8, "application/json")).Result
+        Assert.Contains("A senha não pode ser igual ao login do usuário.", recusada.Content.ReadAsStringAsync().Result)
+        Assert.Equal(cifrada, api.Executar("SELECT Senha_usr FROM Usuarios WHERE Login_usr = 'U10020'"))
     End Sub
 End Class
