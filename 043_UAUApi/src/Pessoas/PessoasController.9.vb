@@ -86,7 +86,9 @@ Namespace Pessoas
                 Next
 
                 ' Copies the stored phones into a list, so the existence test below is a lookup in
-                ' memory rather than another pass over the query result.
+                ' memory rather than another pass over the query result. The principal check above
+                ' may have read them to the end, so the reading starts again from the first.
+                telefones.Rewind()
                 While Not telefones.DefaultView.Eof
                     Dim telAdd As New PesTelInfo With {
                         .Ddd_tel = telefones.Ddd_tel,
