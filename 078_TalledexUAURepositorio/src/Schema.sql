@@ -3050,6 +3050,13 @@ CREATE TABLE [CobrancaCompartilhada] (
     [CodReceptor_ccp] VARCHAR(20),
     PRIMARY KEY ([NumCbc_ccp], [Num_ccp])
 );
+CREATE TABLE [CobrancaCompartilhadaConf] (
+    [Num_cbc] INT,
+    [EmpresaBanco_cbc] SMALLINT,
+    [NumeroBanco_cbc] SMALLINT,
+    [ContaBanco_cbc] VARCHAR(20),
+    PRIMARY KEY ([Num_cbc])
+);
 CREATE TABLE [CobrancaPadrao] (
     [Banco_cbp] SMALLINT,
     [TipoCobranca_cbp] TINYINT,
