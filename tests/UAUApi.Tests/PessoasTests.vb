@@ -35,4 +35,51 @@ Public Class PessoasTests
         Assert.Equal("Elisa Rocha", api.Executar($"SELECT Nome_pes FROM Pessoas WHERE Cod_pes = {codigo} AND Cpf_pes = '86288366757'"))
         Assert.Equal(1, CInt(api.Executar($"SELECT Sexo_pf FROM PesFis WHERE Cod_pf = {codigo}")))
     End Sub
+
+    ''' <summary>
+    ''' A person's phones: a new one is put in and a stored one changed in one request; a principal one beside the stored
+    ''' principal is refused; a stored one asked to be deleted is deleted.
+    ''' </summary>
+    <Fact>
+    Public Sub TelefonesDaPessoaSaoMantidosEExcluidos()
+        api.Permitir("GETELPES")
+        api.Executar("INSERT INTO Pessoas (Cod_pes, Nome_pes, Tipo_pes) VALUES (10030, 'Iara Fontes', 0)")
+        api.Executar("INSERT INTO PesTel (Pes_tel, Fone_tel, Ddd_tel, Ram_tel, Tipo_tel, Principal_tel) VALUES (10030, '32210030', '62', '', 0, 0)")
+
+        api.Postar("Pessoas/ManterTelefone", "{""Numero"":10030,""Telefones"":[{""DDD"":""62"",""Telefone"":""32210030"",""Complemento"":""ramal 5"",""Tipo"":0,""Principal"":0}," &
+                   "{""DDD"":""62"",""Telefone"":""999910030"",""Complemento"":"""",""Tipo"":2,""Principal"":1}]}")
+        Assert.Equal("ramal 5", api.Executar("SELECT Ram_tel FROM PesTel WHERE Pes_tel = 10030 AND Fone_tel = '32210030'"))
+        Assert.Equal(2, CInt(api.Executar("SELECT Tipo_tel FROM PesTel WHERE Pes_tel = 10030 AND Ddd_tel = '62' AND Fone_tel = '999910030'")))
+
+        Dim outroPrincipal = api.Cliente.PostAsync("api/v1/Pessoas/ManterTelefone", New StringContent(
+            "{""Numero"":10030,""Telefones"":[{""DDD"":""11"",""Telefone"":""40010030"",""Tipo"":0,""Principal"":1}]}", Text.Encoding.UTF8, "application/json")).Result
+        Assert.Contains("Já existe um telefone principal para esse cliente.", outroPrincipal.Content.ReadAsStringAsync().Result)
+
+        api.Postar("Pessoas/ExcluirTelefone", "{""Numero"":10030,""Telefones"":[{""DDD"":""62"",""Telefone"":""999910030""}]}")
+        Assert.Equal(0, CInt(api.Executar("SELECT COUNT(*) FROM PesTel WHERE Pes_tel = 10030 AND Fone_tel = '999910030'")))
+        Assert.Equal(1, CInt(api.Executar("SELECT COUNT(*) FROM PesTel WHERE Pes_tel = 10030 AND Fone_tel = '32210030'")))
+    End Sub
+
+    ''' <summary>
+    ''' A person's bank accounts: a new one is saved, then made the default in place of the former default, which can then
+    ''' be deleted.
+    ''' </summary>
+    <Fact>
+    Public Sub ContaBancariaEGravadaFeitaPadraoEAAntigaExcluida()
+        api.Permitir("GEBCOPES")
+        api.Permitir("GECCOR")
+        api.Executar("INSERT INTO Pessoas (Cod_pes, Nome_pes, Tipo_pes) VALUES (10040, 'Joel Prates', 0)")
+        ' A bank's number has at most four digits, so it can't be in this class's range of keys.
+        api.Executar("INSERT INTO Bancos (Numero_banco, Nome_banco) SELECT 9910, 'Banco 9910' WHERE NOT EXISTS (SELECT 1 FROM Bancos WHERE Numero_banco = 9910)")
+        api.Executar("INSERT INTO PesBanco (Pes_pcb, Banco_pcb, Agencia_pcb, Conta_pcb, Padrao_pcb, NomeAg_pcb, TipoConta_pcb, DebitoAutomatico_pcb) VALUES (10040, 9910, '0001', '5000-1', 1, 'Centro', 0, 0)")
+
+        api.Postar("Pessoas/GravarContaBancaria", "{""codigoPessoa"":10040,""banco"":9910,""agencia"":""0002"",""conta"":""6000-2"",""nomeAgencia"":""Norte"",""tipo"":0,""padrao"":false}")
+        Assert.Equal("Norte", api.Executar("SELECT NomeAg_pcb FROM PesBanco WHERE Pes_pcb = 10040 AND Banco_pcb = 9910 AND Agencia_pcb = '0002' AND Conta_pcb = '6000-2' AND Padrao_pcb = 0"))
+
+        api.Postar("Pessoas/AlterarContaPadrao", "{""CodigoPessoa"":10040,""CodigoBanco"":9910,""Agencia"":""0002"",""Conta"":""6000-2""}")
+        Assert.Equal("6000-2", api.Executar("SELECT Conta_pcb FROM PesBanco WHERE Pes_pcb = 10040 AND Padrao_pcb = 1"))
+
+        Assert.Contains("Deletado com sucesso!", api.Postar("Pessoas/ExcluirBancoEContaPorChave", "{""codigoPessoa"":10040,""banco"":9910,""agencia"":""0001"",""conta"":""5000-1""}"))
+        Assert.Equal(0, CInt(api.Executar("SELECT COUNT(*) FROM PesBanco WHERE Pes_pcb = 10040 AND Conta_pcb = '5000-1'")))
+    End Sub
 End Class
