@@ -1,5 +1,6 @@
 Imports System.Net
 Imports System.Text
+Imports Newtonsoft.Json
 Imports Newtonsoft.Json.Linq
 
 <Collection("Api")>
@@ -21,5 +22,39 @@ Public Class UsuariosTests
         Dim inativo = api.Cliente.PostAsync("api/v1/Usuarios/ConsultarUsuariosAtivos", New StringContent("{""login_usuario"":""U8141""}", Encoding.UTF8, "application/json")).Result
         Assert.Equal(HttpStatusCode.BadRequest, inativo.StatusCode)
         Assert.Contains("O usuário não existe!", inativo.Content.ReadAsStringAsync().Result)
+    End Sub
+
+    ''' <summary>A user's last sign-in is stamped with the database's date and time.</summary>
+    <Fact>
+    Public Sub UltimoLoginDoUsuarioRecebeDataEHora()
+        api.Executar("INSERT INTO Usuarios (Login_usr, Nome_usr, Status_usr) VALUES ('U10010', 'Ana 10010', 0)")
+
+        api.Postar("Usuarios/AlterarDtHrLoginUsr", "{""login_usuario"":""U10010""}")
+        Assert.Equal(1, CInt(api.Executar("SELECT COUNT(*) FROM Usuarios WHERE Login_usr = 'U10010' AND DataloginUau_usr IS NOT NULL")))
+    End Sub
+
+    ''' <summary>A new user is put in (a second one with the same login is refused), then its name is changed.</summary>
+    <Fact>
+    Public Sub UsuarioEIncluidoEDepoisAlterado()
+        Dim usuario = Function(acao As Integer, nome As String) JsonConvert.SerializeObject(New With {.tipo_acao = acao,
+            .usr = New With {.UsrInfo = New With {.Login_usr = "U10011", .Nome_usr = nome, .Email_usr = "u10011@exemplo.com.br", .Senha_usr = "XK10011", .Status_usr = 0,
+            .Anexos_usr = 0, .CodPes_usr = 0, .RepresentaGrupo_usr = 0, .DataCad_usr = "2024-01-01", .DataAlt_usr = "2024-01-01", .DataloginUau_usr = "2024-01-01"}}})
+
+        Assert.True(JObject.Parse(api.Postar("Usuarios/GravarUsuario", usuario(0, "Bia 10011"))).Value(Of Boolean)("Sucesso"))
+        Assert.Equal("Bia 10011", api.Executar("SELECT Nome_usr FROM Usuarios WHERE Login_usr = 'U10011' AND Email_usr = 'u10011@exemplo.com.br'"))
+        Assert.False(JObject.Parse(api.Postar("Usuarios/GravarUsuario", usuario(0, "Outra"))).Value(Of Boolean)("Sucesso"))
+
+        Assert.True(JObject.Parse(api.Postar("Usuarios/GravarUsuario", usuario(1, "Beatriz 10011"))).Value(Of Boolean)("Sucesso"))
+        Assert.Equal("Beatriz 10011", api.Executar("SELECT Nome_usr FROM Usuarios WHERE Login_usr = 'U10011'"))
+    End Sub
+
+    ''' <summary>A user edited from the mobile API gets its new name and e-mail and is answered as it now is.</summary>
+    <Fact>
+    Public Sub UsuarioEditadoEDevolvidoComOsNovosDados()
+        api.Executar("INSERT INTO Usuarios (Login_usr, Nome_usr, Email_usr, Status_usr) VALUES ('U10012', 'Caio', 'caio@exemplo.com.br', 0)")
+
+        Dim usuario = JObject.Parse(api.Postar("Usuarios/editarUsuario", "{""Login"":""U10012"",""Nome"":""Caio Lins"",""Email"":""caio.lins@exemplo.com.br"",""Status"":false}"))
+        Assert.Equal("Caio Lins caio.lins@exemplo.com.br", api.Executar("SELECT Nome_usr + ' ' + Email_usr FROM Usuarios WHERE Login_usr = 'U10012' AND DataAlt_usr IS NOT NULL"))
+        Assert.Equal("Caio Lins", usuario.Value(Of String)("Nome_usr"))
     End Sub
 End Class
