@@ -82,4 +82,43 @@ Public Class PessoasTests
         Assert.Contains("Deletado com sucesso!", api.Postar("Pessoas/ExcluirBancoEContaPorChave", "{""codigoPessoa"":10040,""banco"":9910,""agencia"":""0001"",""conta"":""5000-1""}"))
         Assert.Equal(0, CInt(api.Executar("SELECT COUNT(*) FROM PesBanco WHERE Pes_pcb = 10040 AND Conta_pcb = '5000-1'")))
     End Sub
+
+    ''' <summary>A customer's pending web sign-up is kept with its password ciphered and deleted by person and login.</summary>
+    <Fact>
+    Public Sub CadastroPendenteNoPortalEGravadoCifradoEExcluido()
+        api.Postar("Pessoas/GravarUsuarioPendenteUauWeb", "{""info"":{""codpes_upweb"":10050,""login_upweb"":""lia10050"",""senha_upweb"":""123456"",""datasoliccad_upweb"":""2024-06-01""}}")
+        Dim senha = CStr(api.Executar("SELECT Senha_upweb FROM UsuarioPendenteUauWeb WHERE CodPes_upweb = 10050 AND Login_upweb = 'lia10050'"))
+        Assert.False(String.IsNullOrEmpty(senha))
+        Assert.NotEqual("123456", senha)
+
+        api.Postar("Pessoas/ExcluirUsuarioPendenteUauWebPorChave", "{""codigo_pessoa"":""10050"",""login"":""lia10050""}")
+        Assert.Equal(0, CInt(api.Executar("SELECT COUNT(*) FROM UsuarioPendenteUauWeb WHERE CodPes_upweb = 10050")))
+    End Sub
+
+    ''' <summary>A person's portal access takes the login, e-mail and ciphered password given; a password not of six characters is refused.</summary>
+    <Fact>
+    Public Sub AcessoAoPortalDaPessoaEAlteradoESenhaForaDoTamanhoERecusada()
+        api.Executar("INSERT INTO Pessoas (Cod_pes, Nome_pes, Tipo_pes) VALUES (10051, 'Rui Matos', 0)")
+
+        api.Postar("Pessoas/AlterarPessoaAcessoPortal", "{""codigo_pessoa"":10051,""login"":""rui10051"",""senha"":""654321"",""email"":""rui@exemplo.com.br""}")
+        Assert.Equal("rui10051 rui@exemplo.com.br", api.Executar("SELECT Login_pes + ' ' + Email_pes FROM Pessoas WHERE Cod_pes = 10051 AND DataCadPortal_pes IS NOT NULL"))
+        Dim senha = CStr(api.Executar("SELECT Senha_pes FROM Pessoas WHERE Cod_pes = 10051"))
+        Assert.NotEqual("654321", senha)
+
+        Dim recusada = api.Cliente.PostAsync("api/v1/Pessoas/AlterarPessoaAcessoPortal", New StringContent(
+            "{""codigo_pessoa"":10051,""senha"":""12345""}", Text.Encoding.UTF8, "application/json")).Result
+        Assert.Contains("A senha deve ter 6 caracteres.", recusada.Content.ReadAsStringAsync().Result)
+        Assert.Equal(senha, api.Executar("SELECT Senha_pes FROM Pessoas WHERE Cod_pes = 10051"))
+    End Sub
+
+    ''' <summary>Portal credentials are not created when the sign-in carried no site user, and the person's login stays unset.</summary>
+    <Fact>
+    Public Sub CredenciaisDoPortalSemUsuarioDoSiteSaoRecusadas()
+        api.Executar("INSERT INTO Pessoas (Cod_pes, Nome_pes, Tipo_pes, Cpf_pes, DtNasc_pes) VALUES (10052, 'Ivo Neri', 0, '52998224725', '1990-01-02')")
+
+        Dim recusada = api.Cliente.PostAsync("api/v1/Pessoas/CriarCredenciaisUAUWeb", New StringContent(
+            "{""CPF"":""52998224725"",""DataNascimento"":""1990-01-02"",""Login"":""ivo.neri10052"",""Senha"":""123456"",""Email"":""ivo@exemplo.com.br""}", Text.Encoding.UTF8, "application/json")).Result
+        Assert.Contains("Não foi fornecido UsuarioUAUSite válido na autenticação.", recusada.Content.ReadAsStringAsync().Result)
+        Assert.Equal(0, CInt(api.Executar("SELECT COUNT(*) FROM Pessoas WHERE Cod_pes = 10052 AND Login_pes IS NOT NULL")))
+    End Sub
 End Class
