@@ -41,4 +41,91 @@ Public Class ProspectTests
         Dim endereco = JObject.Parse(api.Postar("Prospect/ConsultarProspectPorChave", "{""codigoProspect"": 3002}"))("prospectEnderecoPrincipal")
         Assert.Equal("Rua das Flores 1", $"{endereco("logradouro")} {endereco("enderecoProprio")}")
     End Sub
+
+    ''' <summary>A prospect's document is changed under its prospect and type, then deleted by them.</summary>
+    <Fact>
+    Public Sub DocumentoDoProspectEAlteradoEExcluido()
+        api.Executar("INSERT INTO ProspectDoc (NumPpt_ppd, Tipo_ppd, Registro_ppd) VALUES (10060, 1, 'GO-1')")
+
+        api.Postar("Prospect/AlterarDocumentoProspect", "{""prospectdoc_info"": {""numProspect"": 10060, ""tipoProspect"": 1, ""registro"": ""GO-2"", " &
+                   """orgaoEmissor"": ""SSP"", ""usuarioAlterou"": ""ana""}, ""atualizadocumento_pessoas"": false, ""usuario_logado"": ""ana""}")
+        Assert.Equal("GO-2 SSP", api.Executar("SELECT Registro_ppd + ' ' + OrgaoEmissor_ppd FROM ProspectDoc WHERE NumPpt_ppd = 10060 AND Tipo_ppd = 1"))
+
+        api.Postar("Prospect/ExcluirDocumentoProspectPorChave", "{""cod_prospect"": 10060, ""tipo_doc"": 1, ""atualizar_pessoas"": false, ""usuario_logado"": ""ana""}")
+        Assert.Equal(0, CInt(api.Executar("SELECT COUNT(*) FROM ProspectDoc WHERE NumPpt_ppd = 10060")))
+    End Sub
+
+    ''' <summary>
+    ''' A spouse (kinship 1) is saved as a dependent both ways, the prospect's row is changed, and deleting it deletes both.
+    ''' </summary>
+    <Fact>
+    Public Sub ConjugeEGravadoNosDoisSentidosAlteradoEExcluido()
+        Dim dependente = Function(rota As String, cartorio As String) api.Postar("Prospect/" & rota, "{""prospectdependente_info"": {""numProspect"": 10061, " &
+            """numDependente"": 10062, ""cartorio"": """ & cartorio & """, ""usuarioCadastrou"": ""ana"", ""codGrauParentesco"": 1, ""dataCadastro"": ""2024-05-01""}, " &
+            """atualizadependente_pessoas"": false, ""usuario_logado"": ""ana""}")
+
+        dependente("GravarDependenteProspect", "1º Ofício")
+        Assert.Equal(2, CInt(api.Executar("SELECT COUNT(*) FROM ProspectDependente WHERE (NumPpt_Pdep = 10061 AND NumPptDep_Pdep = 10062) OR (NumPpt_Pdep = 10062 AND NumPptDep_Pdep = 10061)")))
+
+        dependente("AlterarDependenteProspect", "2º Ofício")
+        Assert.Equal("2º Ofício", api.Executar("SELECT Cartorio_Pdep FROM ProspectDependente WHERE NumPpt_Pdep = 10061 AND NumPptDep_Pdep = 10062"))
+
+        api.Postar("Prospect/ExcluirDependenteProspect", "{""cod_prospect"": 10061, ""cod_dependente"": 10062, ""grau_parentesco"": 1, ""atualizar_pessoas"": false, ""usuario_logado"": ""ana""}")
+        Assert.Equal(0, CInt(api.Executar("SELECT COUNT(*) FROM ProspectDependente WHERE NumPpt_Pdep IN (10061, 10062)")))
+    End Sub
+
+    ''' <summary>
+    ''' A follow-up of a prospect's relationship is saved under the next number and given a comment (its user in capitals);
+    ''' one in a closed group is not deleted (GrupoFechado), one in an open group is (AcompanhamentoExcluido).
+    ''' </summary>
+    <Fact>
+    Public Sub AcompanhamentoEGravadoComentadoEExcluidoSoEmGrupoAberto()
+        api.Executar("INSERT INTO ProspectGrupoRelacionamento (NumProsp_pgr, NumGrlc_pgr, Num_pgr, DataCad_pgr, DataFim_pgr) VALUES (10070, 10070, 1, '2024-01-01', NULL), (10070, 10070, 2, '2024-01-01', '2024-02-01')")
+        api.Executar("INSERT INTO ProspectAcomp (NumProsp_ppa, NumGrlc_ppa, NumPgr_ppa, NumRlc_ppa, Num_ppa, Obs_ppa, DataCad_ppa, DataAcomp_ppa) VALUES (10070, 10070, 1, 1, 1, 'Ligou', '2024-03-01', '2024-03-01'), (10070, 10070, 2, 1, 1, 'Visitou', '2024-01-10', '2024-01-10')")
+
+        api.Postar("Prospect/GravarAcompanhamentoDoProspect", "{""num_acomp"":0,""num_pgr"":1,""num_grlc"":10070,""num_rlc"":1,""num_prosp"":10070,""usr_cad"":""ana""," &
+                   """data_cadastro"":""2024-03-05"",""data_acomp"":""2024-03-06"",""obs_acomp"":""Retornar a ligação""}")
+        Assert.Equal("Retornar a ligação", api.Executar("SELECT Obs_ppa FROM ProspectAcomp WHERE NumProsp_ppa = 10070 AND NumGrlc_ppa = 10070 AND NumPgr_ppa = 1 AND NumRlc_ppa = 1 AND Num_ppa = 2"))
+
+        api.Postar("Prospect/GravarComentarioAcompanhamento", "{""num_prosp"":10070,""num_grlc"":10070,""num_pgr"":1,""num_rlc"":1,""num_acomp"":2,""comentario"":""Cliente pediu proposta"",""usuario"":""ana""}")
+        Assert.Equal("ANA", api.Executar("SELECT UsrCad_pca FROM ProspectComentAcomp WHERE NumProsp_ppa = 10070 AND NumPpa_pca = 2 AND Num_pca = 1 AND Comentario_pca = 'Cliente pediu proposta'"))
+
+        Dim excluir = Function(grupo As Integer) api.Postar("Prospect/GerenciarExclusaoAcompanhamento", "{""num_prosp"":10070,""num_grlc"":10070,""num_pgr"":" & grupo & ",""num_rlc"":1,""num_acomp"":1,""usr_cod"":""ana""}")
+        Assert.Equal("0", excluir(2))
+        Assert.Equal("2", excluir(1))
+        Assert.Equal(2, CInt(api.Executar("SELECT SUM(NumPgr_ppa) FROM ProspectAcomp WHERE NumProsp_ppa = 10070 AND Num_ppa = 1")))
+    End Sub
+
+    ''' <summary>
+    ''' A responsible set on a prospect is stored on it with an open history row under the user in capitals; the history
+    ''' row is then closed with a note.
+    ''' </summary>
+    <Fact>
+    Public Sub ResponsavelDefinidoGeraHistoricoQueEAlterado()
+        api.Executar("INSERT INTO Prospect (Num_ppt, Nome_ppt, Tipo_ppt, DataCad_ppt, UsrCad_ppt) VALUES (10082, 'Noé Vilar', 0, '2024-05-02', 'ANA')")
+
+        api.Postar("Prospect/DefinirResponsavel", "{""cod_responsavel"":10083,""num_prosp"":10082,""usr_cad"":""ana""}")
+        Assert.Equal(10083, CInt(api.Executar("SELECT CodPesRespons_ppt FROM Prospect WHERE Num_ppt = 10082")))
+        Dim numero = CInt(api.Executar("SELECT Num_phr FROM ProspectHistoricoRespons WHERE NumProsp_phr = 10082 AND CodPesRespons_phr = 10083 AND UsrCad_phr = 'ANA' AND DataFim_phr IS NULL"))
+
+        api.Postar("Prospect/AlterarProspectHistoricoRespons", "{""prospect_histinfo"":{""numprosp_phr"":10082,""num_phr"":" & numero & ",""codpesrespons_phr"":10083," &
+                   """datacad_phr"":""2024-05-02"",""datafim_phr"":""2024-06-02"",""obs_phr"":""Trocou de loja"",""usrcad_phr"":""ANA""}}")
+        Assert.Equal("Trocou de loja", api.Executar($"SELECT Obs_phr FROM ProspectHistoricoRespons WHERE NumProsp_phr = 10082 AND Num_phr = {numero} AND DataFim_phr = '2024-06-02'"))
+    End Sub
+
+    ''' <summary>A prospect is deleted with its phones and documents; one in a relationship group is not (ErrorGrupoRelacionamento).</summary>
+    <Fact>
+    Public Sub ProspectEExcluidoComSeusDadosSalvoSeTemGrupoDeRelacionamento()
+        api.Executar("INSERT INTO Prospect (Num_ppt, Nome_ppt, Tipo_ppt, DataCad_ppt, UsrCad_ppt) VALUES (10080, 'Ada Lins', 0, '2024-05-02', 'ANA'), (10081, 'Ari Lins', 0, '2024-05-02', 'ANA')")
+        api.Executar("INSERT INTO ProspectTel (NumProsp_ptl, Fone_ptl, DDD_ptl, Tipo_ptl, Principal_ptl) VALUES (10080, '32210080', '62', 0, 1)")
+        api.Executar("INSERT INTO ProspectDoc (NumPpt_ppd, Tipo_ppd, Registro_ppd) VALUES (10080, 1, 'GO-80')")
+        api.Executar("INSERT INTO GrupoRelacionamento (Num_grlc, Descr_grlc, AtInat_grlc) VALUES (10081, 'Lançamento', 0)")
+        api.Executar("INSERT INTO ProspectGrupoRelacionamento (NumProsp_pgr, NumGrlc_pgr, Num_pgr, DataCad_pgr) VALUES (10081, 10081, 1, '2024-01-01')")
+
+        Assert.Equal("0", api.Postar("Prospect/ExcluirProspect", "{""num_ppt"":10080}"))
+        Assert.Equal(0, CInt(api.Executar("SELECT (SELECT COUNT(*) FROM Prospect WHERE Num_ppt = 10080) + (SELECT COUNT(*) FROM ProspectTel WHERE NumProsp_ptl = 10080) + (SELECT COUNT(*) FROM ProspectDoc WHERE NumPpt_ppd = 10080)")))
+
+        Assert.Equal("2", api.Postar("Prospect/ExcluirProspect", "{""num_ppt"":10081}"))
+        Assert.Equal(1, CInt(api.Executar("SELECT COUNT(*) FROM Prospect WHERE Num_ppt = 10081")))
+    End Sub
 End Class
