@@ -72,7 +72,7 @@ Public Class ApiFixture
     ''' </summary>
     Public Sub Permitir(programa As String)
         Executar("INSERT INTO Usuarios (Login_usr, Nome_usr) SELECT '', 'API' WHERE NOT EXISTS (SELECT 1 FROM Usuarios WHERE Login_usr = '')")
-        Executar($"INSERT INTO UsrProg (User_up, Prog_up, Atrib_up) VALUES ('', '{programa}', 126)")
+        Executar($"INSERT INTO UsrProg (User_up, Prog_up, Atrib_up) SELECT '', '{programa}', 126 WHERE NOT EXISTS (SELECT 1 FROM UsrProg WHERE User_up = '' AND Prog_up = '{programa}')")
     End Sub
 
     Private Shared Function PortaLivre() As Integer
