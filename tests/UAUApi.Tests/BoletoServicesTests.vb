@@ -49,4 +49,25 @@ Public Class BoletoServicesTests
             Assert.Contains("(Parcela/Plano)", pdf)
         Next
     End Sub
+
+    ''' <summary>A slip's first e-mail send is dated in the send column, a later one in the resend column.</summary>
+    <Fact>
+    Public Sub EnvioDoBoletoDataPrimeiroOEnvioDepoisOReenvio()
+        api.Executar("INSERT INTO Boleto (SeuNum_Bol, Banco_Bol, ClienteVen_Bol, Empresa_bol) VALUES (10100, 9910, 10100, 10000)")
+
+        api.Postar("BoletoServices/AtualizarDataEnvioBoleto", "{""cod_banco"":9910,""nosso_numero"":10100}")
+        Assert.Equal(1, CInt(api.Executar("SELECT COUNT(*) FROM Boleto WHERE SeuNum_Bol = 10100 AND Banco_Bol = 9910 AND DataEnvioPorEmail_bol IS NOT NULL AND DataReenvioPorEmail_bol IS NULL")))
+
+        api.Postar("BoletoServices/AtualizarDataEnvioBoleto", "{""cod_banco"":9910,""nosso_numero"":10100}")
+        Assert.Equal(1, CInt(api.Executar("SELECT COUNT(*) FROM Boleto WHERE SeuNum_Bol = 10100 AND Banco_Bol = 9910 AND DataReenvioPorEmail_bol IS NOT NULL")))
+    End Sub
+
+    ''' <summary>A slip of a correspondent bank (044) is issued under the bank that serves it (237-2) with its own logo and payee.</summary>
+    <Fact>
+    Public Sub BoletoDeBancoCorrespondenteSaiPeloBancoQueOAtende()
+        Dim banco = CType(JArray.Parse(api.Postar("BoletoServices/GerarBoletoDoBancoCorrespondente", "{""ident_banco"":""044"",""dig_banco"":""7"",""logo_banco"":"""",""cedente_banco"":"""",""campo_livre"":""""}"))(0), JObject)
+        Dim linha = banco.Properties().First().Value.Last
+        Assert.Equal("237-2 B044", $"{linha("IdentBanco")}-{linha("DigBanco")} {linha("LogoBanco")}")
+        Assert.StartsWith("BANCO BVA S.A", CStr(linha("CedenteBanco")))
+    End Sub
 End Class
