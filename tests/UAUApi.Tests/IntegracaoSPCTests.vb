@@ -25,4 +25,18 @@ Public Class IntegracaoSPCTests
         Assert.False(JObject.Parse(texto).Value(Of Boolean)("Sucesso"))
         Assert.Contains("data de nascimento, endereço", JObject.Parse(texto).Value(Of String)("Mensagem"))
     End Sub
+
+    ''' <summary>An SPC record is deleted for a user with the right to delete in CRSPC, and kept (false) for one without.</summary>
+    <Fact>
+    Public Sub RegistroSPCSoEExcluidoComDireitoDeExclusao()
+        api.Executar("INSERT INTO Usuarios (Login_usr, Nome_usr) VALUES ('U10110', 'Com direito'), ('U10111', 'Sem direito')")
+        api.Executar("INSERT INTO UsrProg (User_up, Prog_up, Atrib_up) VALUES ('U10110', 'CRSPC', 126)")
+        api.Executar("INSERT INTO SPCSerasa (Num_spc, Empresa_spc, Obra_spc, NumVen_spc, TipoPar_spc, NumParc_spc, NumParcGer_spc, ValParc_spc, CodPes_spc, Status_spc) VALUES (10110, 10000, 'S1000', 10110, 'P', 1, 1, 500, 10110, 0)")
+
+        Assert.Equal("false", api.Postar("IntegracaoSPC/ExcluirSPCSerasa", "{""numerosp_c"":10110,""usuario_logado"":""U10111""}"))
+        Assert.Equal(1, CInt(api.Executar("SELECT COUNT(*) FROM SPCSerasa WHERE Num_spc = 10110")))
+
+        Assert.Equal("true", api.Postar("IntegracaoSPC/ExcluirSPCSerasa", "{""numerosp_c"":10110,""usuario_logado"":""U10110""}"))
+        Assert.Equal(0, CInt(api.Executar("SELECT COUNT(*) FROM SPCSerasa WHERE Num_spc = 10110")))
+    End Sub
 End Class
