@@ -57,4 +57,18 @@ Public Class UsuariosTests
         Assert.Equal("Caio Lins caio.lins@exemplo.com.br", api.Executar("SELECT Nome_usr + ' ' + Email_usr FROM Usuarios WHERE Login_usr = 'U10012' AND DataAlt_usr IS NOT NULL"))
         Assert.Equal("Caio Lins", usuario.Value(Of String)("Nome_usr"))
     End Sub
+
+    ''' <summary>A user's profile copied from another with its settings: the user's settings become the other's, but for screen layouts.</summary>
+    <Fact>
+    Public Sub PerfilCopiadoTrazAsConfiguracoesDoOutroUsuario()
+        api.Executar("INSERT INTO Usuarios (Login_usr, Nome_usr, Status_usr) VALUES ('U10013', 'Origem', 0), ('U10014', 'Destino', 0)")
+        api.Executar("INSERT INTO ConfigUsuarios (Usuario_cfg, Configuracao_cfg, Valor_cfg) VALUES ('U10013', 'WIdioma', 'en'), ('U10013', 'WLayTelaObras', 'x'), ('U10014', 'WAntiga', '1')")
+
+        Dim corpo = JsonConvert.SerializeObject(New With {.usr = New With {.LoginUsrOrigem = "U10013", .CopiaConfiguracaoUsuario = True,
+            .UsrInfo = New With {.Login_usr = "U10014", .Nome_usr = "Destino", .Status_usr = 0, .Anexos_usr = 0, .CodPes_usr = 0, .RepresentaGrupo_usr = 0,
+                .DataCad_usr = "2024-01-01", .DataAlt_usr = "2024-01-01", .DataloginUau_usr = "2024-01-01"}}})
+        Assert.True(JObject.Parse(api.Postar("Usuarios/CopiarPerfilDeOutroUsuario", corpo)).Value(Of Boolean)("Sucesso"))
+        Assert.Equal(1, CInt(api.Executar("SELECT COUNT(*) FROM ConfigUsuarios WHERE Usuario_cfg = 'U10014'")))
+        Assert.Equal("en", api.Executar("SELECT Valor_cfg FROM ConfigUsuarios WHERE Usuario_cfg = 'U10014' AND Configuracao_cfg = 'WIdioma'"))
+    End Sub
 End Class
