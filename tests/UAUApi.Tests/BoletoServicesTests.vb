@@ -70,4 +70,23 @@ Public Class BoletoServicesTests
         Assert.Equal("237-2 B044", $"{linha("IdentBanco")}-{linha("DigBanco")} {linha("LogoBanco")}")
         Assert.StartsWith("BANCO BVA S.A", CStr(linha("CedenteBanco")))
     End Sub
+
+    ''' <summary>A slip's PDF: one already kept is answered as kept; one not yet kept is drawn, a PDF with the slip's captions.</summary>
+    <Fact>
+    Public Sub PdfDoBoletoGuardadoVemComoEstaEONovoEDesenhado()
+        api.Executar("INSERT INTO Empresas (Codigo_emp, Desc_emp, CGC_emp, TipoInsc_emp) SELECT 10001, 'Dez mil e um', '12345678000190', 1 WHERE NOT EXISTS (SELECT 1 FROM Empresas WHERE Codigo_emp = 10001)")
+        api.Executar("INSERT INTO Pessoas (Cod_pes, Nome_pes, Tipo_pes, Cpf_pes) VALUES (10101, 'Ema Reis', 0, '12345678909')")
+        api.Executar("INSERT INTO Bancos (Numero_banco, Nome_banco) SELECT 104, 'Caixa' WHERE NOT EXISTS (SELECT 1 FROM Bancos WHERE Numero_banco = 104)")
+        For Each numero In {10101, 10102}
+            api.Executar("INSERT INTO Boleto (SeuNum_Bol, Banco_Bol, ClienteVen_Bol, Empresa_bol, DataGera_bol, DataEmis_Bol, DataVenc_bol, ValDoc_Bol, ValCobrado_bol, ValDesconto_bol, ValDeducao_Bol, ValMoraMulta_Bol, ValAcrescimo_Bol, CampoLivre_Bol, NossoNum_Bol, InstrucaoImp_Bol) " &
+                         $"VALUES ({numero}, 104, 10101, 10001, '2024-01-05', '2024-01-05', '2024-02-10', 100.5, 0, 0, 0, 0, 0, '1234567890123456789012345', '14/0{numero}', '')")
+            api.Executar($"INSERT INTO RecebAuto (SeuNum_Rea, Banco_Rea, Empresa_rea, ObraPrc_Rea, NumVendPrc_Rea) VALUES ({numero}, 104, 10001, 'B1000', 10101)")
+        Next
+        api.Executar("UPDATE Boleto SET BoletoBase64_bol = 'JVBERi0xLjQgZ3VhcmRhZG8=' WHERE SeuNum_Bol = 10101 AND Banco_Bol = 104")
+
+        Assert.Equal("""JVBERi0xLjQgZ3VhcmRhZG8=""", api.Postar("BoletoServices/GerarPDFBoleto", "{""cod_banco"":104,""seu_numero"":10101}"))
+
+        Dim pdf = Text.Encoding.GetEncoding("iso-8859-1").GetString(Convert.FromBase64String(JToken.Parse(api.Postar("BoletoServices/GerarPDFBoleto", "{""cod_banco"":104,""seu_numero"":10102}")).Value(Of String)()))
+        Assert.StartsWith("%PDF", pdf)
+    End Sub
 End Class
