@@ -1,3 +1,5 @@
+Imports Newtonsoft.Json.Linq
+
 <Collection("Api")>
 Public Class InadimplenciaRecuperacaoTests
     Private ReadOnly api As ApiFixture
@@ -86,5 +88,66 @@ Public Class InadimplenciaRecuperacaoTests
         Assert.Equal("true", api.Postar("InadimplenciaRecuperacao/ExcluirObservacaoEtapaRecup", "{""num_iep_ino"":10011,""num_ine_ino"":1,""num_ino"":1}"))
         Assert.Equal("true", api.Postar("InadimplenciaRecuperacao/ExcluirInadimpEtapa", "{""codigo_etapa"":1,""codigo_recup"":10011}"))
         Assert.Equal(0, CInt(api.Executar("SELECT COUNT(*) FROM InadimpEtapa WHERE NumIep_ine = 10011")))
+    End Sub
+
+    ''' <summary>The rows of the first table of a data set the API answered (the first row gives the column types).</summary>
+    Private Shared Function Linhas(texto As String) As IEnumerable(Of JToken)
+        Return CType(JArray.Parse(texto)(0), JObject).Properties().First().Value.Skip(1)
+    End Function
+
+    ''' <summary>
+    ''' The general stages read by number and by state (active ones only), and their observations by stage and by key.
+    ''' </summary>
+    <Fact>
+    Public Sub EtapasGeraisEObservacoesSaoConsultadas()
+        api.Executar("INSERT INTO InadimpEtapaGeral (Num_ieg, DiasAtraso_ieg, TituloEtapa_ieg, Descr_ieg, UsrCad_ieg, DataCad_ieg, AtInat_ieg) VALUES " &
+                     "(10006, 10, 'Aviso 10006', 'Carta', '', '2024-01-01', 0), (10007, 20, 'Inativa 10007', 'Nada', '', '2024-01-01', 1)")
+        api.Executar("INSERT INTO InadimpEtapaGeralObs (NumIeg_igo, Num_igo, Obs_igo, DataCad_igo, UsrCad_igo) VALUES (10006, 1, 'Primeira', '2024-01-01', ''), (10006, 2, 'Segunda', '2024-01-02', '')")
+
+        Assert.Equal({"Aviso 10006"}, Linhas(api.Postar("InadimplenciaRecuperacao/ConsultarEtapaPorCodigo", "{""codigo_etapa"":10006}")).Select(Function(l) CStr(l("TituloEtapa_ieg"))))
+        Dim ativas = Linhas(api.Postar("InadimplenciaRecuperacao/ConsultarEtapas", "{""ativo_inativo"":0}")).Select(Function(l) CInt(l("Num_ieg"))).ToList()
+        Assert.Contains(10006, ativas)
+        Assert.DoesNotContain(10007, ativas)
+
+        Assert.Equal({"Primeira", "Segunda"}, Linhas(api.Postar("InadimplenciaRecuperacao/ConsultarObservacoesPorEtapa", "{""cod_etapa"":10006}")).Select(Function(l) CStr(l("Obs_igo"))))
+        Assert.Equal({"Segunda"}, Linhas(api.Postar("InadimplenciaRecuperacao/ConsultarObservacaoEtapaPorChavePrimaria", "{""num_igo"":2,""num_ieg_igo"":10006}")).Select(Function(l) CStr(l("Obs_igo"))))
+    End Sub
+
+    ''' <summary>
+    ''' A recovery's own reads: the recovery by code and status, one stage by key, all its stages, the active one, the grid
+    ''' of active stages with their general stage's title, and its stages' observations (all and by stage).
+    ''' </summary>
+    <Fact>
+    Public Sub RecuperacaoEtapasEObservacoesSaoConsultadas()
+        api.Executar("INSERT INTO InadimpEtapaGeral (Num_ieg, DiasAtraso_ieg, TituloEtapa_ieg, Descr_ieg, UsrCad_ieg, DataCad_ieg, AtInat_ieg) VALUES (10008, 10, 'Cobrança 10008', 'Ligar', '', '2024-01-01', 0)")
+        api.Executar("INSERT INTO InadimpRecup (Num_iep, Empresa_iep, Obra_iep, NumVend_iep, NumParc_iep, TipoPrc_iep, NumParcGer_iep, DataCad_iep, UsrCad_iep, Status_iep) VALUES (10012, 10000, 'R1000', 10012, 1, 'P', 1, '2024-01-01', '', 0)")
+        api.Executar("INSERT INTO InadimpEtapa (NumIep_ine, Num_ine, NumIeg_ine, DataInicio_ine, AtInat_ine, Descr_ine, Pendente_ine) VALUES (10012, 1, 10008, '2024-01-01', 1, 'Primeira', 0), (10012, 2, 10008, '2024-02-01', 0, 'Segunda', 0)")
+        api.Executar("INSERT INTO InadimpEtapaObs (NumIep_ino, NumIne_ino, Num_ino, Obs_ino, DataCad_ino, UsrCad_ino) VALUES (10012, 1, 1, 'Avisado', '2024-01-02', ''), (10012, 2, 1, 'Ligado', '2024-02-02', '')")
+        Dim consulta = Function(rota As String, corpo As String) Linhas(api.Postar("InadimplenciaRecuperacao/" & rota, corpo))
+
+        Assert.Single(consulta("ConsultarRecuperacao", "{""codigo_recup"":10012,""status"":0}"))
+        Assert.Empty(consulta("ConsultarRecuperacao", "{""codigo_recup"":10012,""status"":1}"))
+        Assert.Equal({"Primeira"}, consulta("ConsultarInadimpEtapa", "{""codigo_etapa"":1,""codigo_recup"":10012}").Select(Function(l) CStr(l("Descr_ine"))))
+        Assert.Equal({"Primeira", "Segunda"}, consulta("ConsultarInadimpEtapasPorRecuperacao", "{""codigo_recup"":10012}").Select(Function(l) CStr(l("Descr_ine"))))
+        Assert.Equal({"Segunda"}, consulta("ConsultarInadimpEtapaAtivaPorRecuperacao", "{""codigo_recup"":10012}").Select(Function(l) CStr(l("Descr_ine"))))
+        Assert.Equal({"Segunda Cobrança 10008"}, consulta("ConsultarGridInadimpEtapasPorRecuperacao", "{""codigo_recup"":10012,""ativo_inativo"":0}").Select(Function(l) $"{l("Descr_ine")} {l("TituloEtapa_ieg")}"))
+        Assert.Equal({"Avisado", "Ligado"}, consulta("ConsultarObservacoesEtapaRecup", "{""codigo_recup"":10012}").Select(Function(l) CStr(l("Obs_ino"))))
+        Assert.Equal({"Ligado"}, consulta("ConsultarObservacoesEtapaRecupPorEtapa", "{""codigo_etapa"":2,""codigo_recup"":10012}").Select(Function(l) CStr(l("Obs_ino"))))
+    End Sub
+
+    ''' <summary>
+    ''' An active recovery whose installment is still in the receivables is valid; one whose installment is not is cancelled
+    ''' (status 2) and answered as not valid.
+    ''' </summary>
+    <Fact>
+    Public Sub RecuperacaoSemParcelaEmContasReceberECancelada()
+        api.Executar("INSERT INTO InadimpRecup (Num_iep, Empresa_iep, Obra_iep, NumVend_iep, NumParc_iep, TipoPrc_iep, NumParcGer_iep, DataCad_iep, UsrCad_iep, Status_iep) VALUES " &
+                     "(10013, 10000, 'R1000', 10013, 1, 'P', 1, '2024-01-01', '', 0), (10014, 10000, 'R1000', 10014, 1, 'P', 1, '2024-01-01', '', 0)")
+        api.Executar("INSERT INTO ContasReceber (NumParc_Prc, Tipo_Prc, NumParcGer_Prc, Empresa_prc, Obra_Prc, NumVend_prc, Data_Prc, Valor_Prc) VALUES (1, 'P', 1, 10000, 'R1000', 10013, '2024-01-10', 1000)")
+
+        Assert.Equal("true", api.Postar("InadimplenciaRecuperacao/ValidarParcelaEmContasReceber", "{""codigo_recup"":10013}"))
+        Assert.Equal("false", api.Postar("InadimplenciaRecuperacao/ValidarParcelaEmContasReceber", "{""codigo_recup"":10014}"))
+        Assert.Equal(0, CInt(api.Executar("SELECT Status_iep FROM InadimpRecup WHERE Num_iep = 10013")))
+        Assert.Equal(2, CInt(api.Executar("SELECT Status_iep FROM InadimpRecup WHERE Num_iep = 10014")))
     End Sub
 End Class
