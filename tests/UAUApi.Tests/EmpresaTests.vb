@@ -18,4 +18,29 @@ Public Class EmpresaTests
 
         Assert.Equal({"7000|70000000000170|2062"}, empresas.Select(Function(e) $"{e("Codigo")}|{e("Cnpj")}|{e("Natureza")}"))
     End Sub
+
+    ''' <summary>The rows of the first table of a data set the API answered (the first row gives the column types).</summary>
+    Private Shared Function Linhas(texto As String) As IEnumerable(Of JToken)
+        Return CType(JArray.Parse(texto)(0), JObject).Properties().First().Value.Skip(1)
+    End Function
+
+    ''' <summary>
+    ''' A company read by code (its data and its row), a setting of it, the companies a user works in, and the active
+    ''' companies (an inactive one left out).
+    ''' </summary>
+    <Fact>
+    Public Sub EmpresaEConsultadaComSuaConfiguracaoUsuariosEAtivas()
+        api.Executar("INSERT INTO Empresas (Codigo_emp, Desc_emp, CGC_emp, AtInat_emp) VALUES (10002, 'Construtora 10002', '10002000000100', 0), (10003, 'Extinta 10003', '10003000000100', 1)")
+        api.Executar("INSERT INTO ObrUsr (Usr_uo, Emp_uo, Obr_uo) VALUES ('U10030', 10002, 'E1000'), ('U10030', 10002, 'E1001')")
+        api.Executar("INSERT INTO ConfigEmpresas (CodEmp_cfg, Tipo_cfg, CodTipo_cfg, Configuracao_cfg, Valor_cfg) VALUES (10002, 0, 0, 'WPrazo', '5')")
+
+        Assert.Equal({"Construtora 10002"}, Linhas(api.Postar("Empresa/ConsultarEmpresa", "{""codigoEmpresa"":10002}")).Select(Function(l) CStr(l("Desc_emp"))))
+        Assert.Equal({"10002000000100"}, Linhas(api.Postar("Empresa/ConsultarEmpresaPorChave", "{""num_emp"":10002}")).Select(Function(l) CStr(l("CGC_emp"))))
+        Assert.Equal("""5""", api.Postar("Empresa/ConsultarConfigEmpresa", "{""empresa"":10002,""config"":""WPrazo""}"))
+        Assert.Equal({10002}, Linhas(api.Postar("Empresa/ConsultarEmpresasPorUsuario", "{""usuario_logado"":""U10030""}")).Select(Function(l) CInt(l("Codigo_emp"))))
+
+        Dim ativas = JArray.Parse(api.Postar("Empresa/ObterEmpresasAtivas", "")).Select(Function(e) CInt(e("Codigo_emp"))).ToList()
+        Assert.Contains(10002, ativas)
+        Assert.DoesNotContain(10003, ativas)
+    End Sub
 End Class
