@@ -22,4 +22,15 @@ Public Class RecebiveisTests
         Assert.Equal("Deposito 8170 -> Cartao 8170", CStr(resposta("DescricaoMeioPreferencialRecebidoAnterior")) & " -> " & CStr(resposta("DescricaoMeioPreferencialRecebidoAtual")))
         Assert.Equal(meio("Cartao 8170"), CInt(api.Executar("SELECT NumMdrPreferencial_prc FROM ContasReceber WHERE Empresa_prc = 8170 AND Obra_Prc = 'R8170' AND NumVend_prc = 8170")))
     End Sub
+
+    ''' <summary>The preferred means of receipt offered are the active ones, by number and description.</summary>
+    <Fact>
+    Public Sub MeiosPreferenciaisSaoOsAtivos()
+        api.Executar("INSERT INTO MeiosDeRecebimento (Descricao_Mdr, AtInat_Mdr) VALUES ('Pix 10050', 0), ('Cheque 10050', 1)")
+
+        Dim resposta = api.Cliente.GetAsync("api/v1/Recebiveis/ConsultarMeiosPreferenciaisRecebimento").Result
+        Dim meios = JArray.Parse(resposta.Content.ReadAsStringAsync().Result).Select(Function(m) $"{m("Codigo")} {m("Descricao")}").ToList()
+        Assert.Contains($"{api.Executar("SELECT Num_Mdr FROM MeiosDeRecebimento WHERE Descricao_Mdr = 'Pix 10050'")} Pix 10050", meios)
+        Assert.DoesNotContain(meios, Function(m) m.EndsWith("Cheque 10050"))
+    End Sub
 End Class
