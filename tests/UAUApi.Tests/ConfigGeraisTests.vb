@@ -57,4 +57,16 @@ Public Class ConfigGeraisTests
         api.Postar("ConfigGerais/ConfigUserBIUAU", "{""UsuarioUAU"":""U10002"",""UsuarioBI"":""bia"",""SenhaBI"":""s3nh4"",""Excluir"":true}")
         Assert.Equal("false", api.Postar("ConfigGerais/RetornarConfigUsuario", "{""UsuarioUAU"":""U10002""}"))
     End Sub
+
+    ''' <summary>A general setting and a company's setting are read by their keys; the database version is that of the latest update.</summary>
+    <Fact>
+    Public Sub ConfiguracoesEVersaoDoBancoSaoLidas()
+        api.Executar("INSERT INTO ConfigGerais (Item_cfg, Configuracao_cfg, Valor_cfg) VALUES ('T10003', 'WModelo', 'Padrão')")
+        api.Executar("INSERT INTO ConfigEmpresas (CodEmp_cfg, Tipo_cfg, CodTipo_cfg, Configuracao_cfg, Valor_cfg) VALUES (10007, 0, 0, 'WCarencia', '3')")
+        api.Executar("INSERT INTO HistoricoVersoesBD (DataAtualizacao_hvbd, VersaoBD_hvbd) VALUES ('2099-01-01', '9.10000'), ('2098-01-01', '8.10000')")
+
+        Assert.Equal("""Padrão""", api.Postar("ConfigGerais/RetornarConfiguracoesGerais", "{""item"":""T10003"",""configuracao"":""WModelo""}"))
+        Assert.Equal("""3""", api.Postar("ConfigGerais/RetornarConfiguracaoEmpresa", "{""empresa"":10007,""configuracao"":""WCarencia""}"))
+        Assert.Equal("""9.10000""", api.Postar("ConfigGerais/RetornarVersaoBD", ""))
+    End Sub
 End Class
