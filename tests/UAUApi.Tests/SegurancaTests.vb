@@ -1,4 +1,5 @@
 Imports System.Text
+Imports Newtonsoft.Json.Linq
 
 <Collection("Api")>
 Public Class SegurancaTests
@@ -37,5 +38,28 @@ Public Class SegurancaTests
         Dim recusada = api.Cliente.PostAsync("api/v1/Seguranca/AlterarSenha", New StringContent("{""usuario"":""U10020"",""senha"":""u10020""}", Encoding.UTF8, "application/json")).Result
         Assert.Contains("A senha não pode ser igual ao login do usuário.", recusada.Content.ReadAsStringAsync().Result)
         Assert.Equal(cifrada, api.Executar("SELECT Senha_usr FROM Usuarios WHERE Login_usr = 'U10020'"))
+    End Sub
+
+    ''' <summary>The works a user works in, of every company or of one, with a stopped work left out.</summary>
+    <Fact>
+    Public Sub ObrasDoUsuarioSemAParalisada()
+        api.Executar("INSERT INTO Empresas (Codigo_emp, Desc_emp) VALUES (10008, 'Oito'), (10009, 'Nove')")
+        api.Executar("INSERT INTO Obras (Empresa_obr, Cod_obr, Descr_obr, Status_obr) VALUES (10008, 'W1000', 'Torre', 0), (10008, 'W1001', 'Parada', 1), (10009, 'W1002', 'Casa', 0)")
+        api.Executar("INSERT INTO ObrUsr (Usr_uo, Emp_uo, Obr_uo) VALUES ('U10100', 10008, 'W1000'), ('U10100', 10008, 'W1001'), ('U10100', 10009, 'W1002')")
+        Dim obras = Function(rota As String, corpo As String) CType(JArray.Parse(api.Postar("Seguranca/" & rota, corpo))(0), JObject)("Obras").Skip(1).Select(Function(o) CStr(o("Cod_obr")))
+
+        Assert.Equal({"W1000", "W1002"}, obras("ConsultarObrasEmpresasPorUsuario", "{""login_usuario"":""U10100""}").OrderBy(Function(o) o))
+        Assert.Equal({"W1002"}, obras("ConsultarObrasPorUsuarioEmpresa", "{""usuario"":""U10100"",""empresa"":10009}"))
+    End Sub
+
+    ''' <summary>A list of rights asked at once for a user: each answered as the sum given in its program holds it or not.</summary>
+    <Fact>
+    Public Sub ListaDePermissoesRespondeCadaDireito()
+        api.Executar("INSERT INTO Usuarios (Login_usr, Nome_usr) VALUES ('U10101', 'Usuario 10101')")
+        api.Executar("INSERT INTO UsrProg (User_up, Prog_up, Atrib_up) VALUES ('U10101', 'P10101', 10)")
+
+        Dim permissoes = JArray.Parse(api.Postar("Seguranca/ChecarListaPermissaoMob", "{""usuario"":""U10101"",""permissoes"":[" &
+            "{""programa"":""P10101"",""permissao_solicitada"":8},{""programa"":""P10101"",""permissao_solicitada"":32}]}"))
+        Assert.Equal({"8 True", "32 False"}, permissoes.Select(Function(p) $"{p("TipoPermissao")} {p("TemPermissao")}"))
     End Sub
 End Class
