@@ -1,4 +1,5 @@
 Imports System.Net
+Imports Newtonsoft.Json.Linq
 
 <Collection("Api")>
 Public Class AutenticadorTests
@@ -18,5 +19,35 @@ Public Class AutenticadorTests
 
         Assert.Equal(HttpStatusCode.BadRequest, resposta.StatusCode)
         Assert.Contains("Login do usuário ou a senha estão incorretos.", resposta.Content.ReadAsStringAsync().Result)
+    End Sub
+
+    ''' <summary>
+    ''' The mobile app refuses a password other than the one set through the API, and a login longer than a user's (a
+    ''' person's portal login) has no access to it.
+    ''' </summary>
+    <Fact>
+    Public Sub AplicativoRecusaSenhaErradaELoginDePessoa()
+        api.Executar("INSERT INTO Usuarios (Login_usr, Nome_usr, Status_usr, Email_usr) VALUES ('U10120', 'Usuario 10120', 0, 'u10120@exemplo.com.br')")
+        api.Postar("Seguranca/AlterarSenha", "{""usuario"":""U10120"",""senha"":""Casa2024""}")
+        Dim entrar = Function(login As String, senha As String) api.Cliente.PostAsync("api/v1/Autenticador/AutenticarUsuarioMobile", New StringContent(
+            "{""login"":""" & login & """,""senha"":""" & senha & """}", Text.Encoding.UTF8, "application/json")).Result
+
+        Dim errada = entrar("U10120", "Casa2025")
+        Assert.Equal(HttpStatusCode.Unauthorized, errada.StatusCode)
+        Assert.Contains("Usuário ou senha incorretos.", errada.Content.ReadAsStringAsync().Result)
+
+        Dim pessoa = entrar("cliente10120", "Casa2024")
+        Assert.Equal(HttpStatusCode.Unauthorized, pessoa.StatusCode)
+        Assert.Contains("Você não possui acesso a esse aplicativo!", pessoa.Content.ReadAsStringAsync().Result)
+    End Sub
+
+    ''' <summary>Without a signed-in user the API answers that nobody is signed in, both to the check and to the signed-in user's data.</summary>
+    <Fact>
+    Public Sub SemUsuarioLogadoAsConsultasSaoRecusadas()
+        For Each rota In {"VerificaUsuarioLogado", "ConsultarDadosUsrLogado"}
+            Dim resposta = api.Cliente.PostAsync("api/v1/Autenticador/" & rota, New StringContent("", Text.Encoding.UTF8, "application/json")).Result
+            Assert.Equal(HttpStatusCode.Unauthorized, resposta.StatusCode)
+            Assert.Contains("Usuário não está logado!", resposta.Content.ReadAsStringAsync().Result)
+        Next
     End Sub
 End Class
