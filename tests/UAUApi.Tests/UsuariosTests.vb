@@ -71,4 +71,29 @@ Public Class UsuariosTests
         Assert.Equal(1, CInt(api.Executar("SELECT COUNT(*) FROM ConfigUsuarios WHERE Usuario_cfg = 'U10014'")))
         Assert.Equal("en", api.Executar("SELECT Valor_cfg FROM ConfigUsuarios WHERE Usuario_cfg = 'U10014' AND Configuracao_cfg = 'WIdioma'"))
     End Sub
+
+    ''' <summary>
+    ''' Users read: the status of one (an unknown login counts as inactive), those whose login starts with a text and of a
+    ''' status with their group's name, whether one uses the security module, and one with whether the asker may edit it.
+    ''' </summary>
+    <Fact>
+    Public Sub UsuariosSaoConsultadosPorStatusFiltroESeguranca()
+        api.Executar("INSERT INTO GruposDeUsuario (Cod_cad, Descr_cad) VALUES ('G10015', 'Compras 10015')")
+        api.Executar("INSERT INTO Usuarios (Login_usr, Nome_usr, Status_usr, Grupo_usr, UsarSeguranca_Usr) VALUES " &
+                     "('U100150', 'Ativo', 0, 'G10015', 1), ('U100151', 'Inativo', 1, 'G10015', 0), ('U100152', 'Outro', 0, NULL, 0)")
+
+        Assert.Equal("1", api.Postar("Usuarios/StatusUsuario", "{""usuario"":""U100151""}"))
+        Assert.Equal("0", api.Postar("Usuarios/StatusUsuario", "{""usuario"":""U100150""}"))
+        Assert.Equal("1", api.Postar("Usuarios/StatusUsuario", "{""usuario"":""U100159""}"))
+
+        Dim filtrados = CType(JArray.Parse(api.Postar("Usuarios/ConsultarUsuariosComFiltro", "{""login"":""U10015"",""status"":0}"))(0), JObject).Properties().First().Value.Skip(1)
+        Assert.Equal({"U100150", "U100152"}, filtrados.Select(Function(u) CStr(u("Login_usr"))))
+        Assert.Equal("Compras 10015", CStr(filtrados.First()("Descr_cad")))
+
+        Assert.Equal("true", api.Postar("Usuarios/VerificaPermissaoModuloSeguranca", "{""login"":""U100150""}"))
+        Assert.Equal("false", api.Postar("Usuarios/VerificaPermissaoModuloSeguranca", "{""login"":""U100152""}"))
+
+        Dim usuario = JObject.Parse(api.Postar("Usuarios/RetornaUsuario", "{""usuario"":""U100151"",""usuarioLogado"":""U100150""}"))
+        Assert.Equal("Inativo Compras 10015 True", $"{usuario("Usuario")("Nome_usr")} {usuario("Usuario")("Descr_cad")} {usuario("permissaoEdit")}")
+    End Sub
 End Class
