@@ -38,10 +38,10 @@ Public Class PessoasTests
 
     ''' <summary>
     ''' A person's phones: a new one is put in and a stored one changed in one request; a principal one beside the stored
-    ''' principal is refused; a stored one asked to be deleted is deleted.
+    ''' principal is refused; the phones are read back; a stored one asked to be deleted is deleted.
     ''' </summary>
     <Fact>
-    Public Sub TelefonesDaPessoaSaoMantidosEExcluidos()
+    Public Sub TelefonesDaPessoaSaoMantidosConsultadosEExcluidos()
         api.Permitir("GETELPES")
         api.Executar("INSERT INTO Pessoas (Cod_pes, Nome_pes, Tipo_pes) VALUES (10030, 'Iara Fontes', 0)")
         api.Executar("INSERT INTO PesTel (Pes_tel, Fone_tel, Ddd_tel, Ram_tel, Tipo_tel, Principal_tel) VALUES (10030, '32210030', '62', '', 0, 0)")
@@ -50,6 +50,8 @@ Public Class PessoasTests
                    "{""DDD"":""62"",""Telefone"":""999910030"",""Complemento"":"""",""Tipo"":2,""Principal"":1}]}")
         Assert.Equal("ramal 5", api.Executar("SELECT Ram_tel FROM PesTel WHERE Pes_tel = 10030 AND Fone_tel = '32210030'"))
         Assert.Equal(2, CInt(api.Executar("SELECT Tipo_tel FROM PesTel WHERE Pes_tel = 10030 AND Ddd_tel = '62' AND Fone_tel = '999910030'")))
+        Assert.Equal({"32210030 ramal 5 0", "999910030  1"}, JArray.Parse(api.Postar("Pessoas/ConsultarTelefones", "{""Numero"":10030}")).
+            Select(Function(t) $"{t("Telefone")} {t("Complemento")} {t("Principal")}").OrderBy(Function(t) t))
 
         Dim outroPrincipal = api.Cliente.PostAsync("api/v1/Pessoas/ManterTelefone", New StringContent(
             "{""Numero"":10030,""Telefones"":[{""DDD"":""11"",""Telefone"":""40010030"",""Tipo"":0,""Principal"":1}]}", Text.Encoding.UTF8, "application/json")).Result
@@ -61,11 +63,11 @@ Public Class PessoasTests
     End Sub
 
     ''' <summary>
-    ''' A person's bank accounts: a new one is saved, then made the default in place of the former default, which can then
-    ''' be deleted.
+    ''' A person's bank accounts: a new one is saved, then made the default in place of the former default (as the accounts
+    ''' read back show), which can then be deleted.
     ''' </summary>
     <Fact>
-    Public Sub ContaBancariaEGravadaFeitaPadraoEAAntigaExcluida()
+    Public Sub ContaBancariaEGravadaFeitaPadraoConsultadaEAAntigaExcluida()
         api.Permitir("GEBCOPES")
         api.Permitir("GECCOR")
         api.Executar("INSERT INTO Pessoas (Cod_pes, Nome_pes, Tipo_pes) VALUES (10040, 'Joel Prates', 0)")
@@ -78,6 +80,8 @@ Public Class PessoasTests
 
         api.Postar("Pessoas/AlterarContaPadrao", "{""CodigoPessoa"":10040,""CodigoBanco"":9910,""Agencia"":""0002"",""Conta"":""6000-2""}")
         Assert.Equal("6000-2", api.Executar("SELECT Conta_pcb FROM PesBanco WHERE Pes_pcb = 10040 AND Padrao_pcb = 1"))
+        Assert.Equal({"5000-1 False", "6000-2 True"}, JArray.Parse(api.Postar("Pessoas/ConsultarContasBancarias", "{""codigo"":""10040""}")).
+            Select(Function(c) $"{c("conta")} {c("padrao")}").OrderBy(Function(c) c))
 
         Assert.Contains("Deletado com sucesso!", api.Postar("Pessoas/ExcluirBancoEContaPorChave", "{""codigoPessoa"":10040,""banco"":9910,""agencia"":""0001"",""conta"":""5000-1""}"))
         Assert.Equal(0, CInt(api.Executar("SELECT COUNT(*) FROM PesBanco WHERE Pes_pcb = 10040 AND Conta_pcb = '5000-1'")))
