@@ -125,4 +125,22 @@ Public Class PessoasTests
         Assert.Contains("Não foi fornecido UsuarioUAUSite válido na autenticação.", recusada.Content.ReadAsStringAsync().Result)
         Assert.Equal(0, CInt(api.Executar("SELECT COUNT(*) FROM Pessoas WHERE Cod_pes = 10052 AND Login_pes IS NOT NULL")))
     End Sub
+
+    ''' <summary>
+    ''' People read: by a name pattern and type (the company of the same name left out), by portal login (0 for none), and
+    ''' by code with its data.
+    ''' </summary>
+    <Fact>
+    Public Sub PessoasSaoConsultadasPorNomeLoginEChave()
+        api.Executar("INSERT INTO Pessoas (Cod_pes, Nome_pes, Tipo_pes, Cpf_pes, Login_pes) VALUES (10031, 'Tales 10031 Souza', 0, '52998224725', 'tales10031'), (10032, 'Tales 10031 Ltda', 1, '12345678000190', NULL)")
+
+        Dim fisicas = CType(JArray.Parse(api.Postar("Pessoas/ConsultarPessoasPorNome", "{""nome"":""Tales 10031%"",""tipo_pessoa"":0}"))(0), JObject).Properties().First().Value.Skip(1)
+        Assert.Equal({10031}, fisicas.Select(Function(p) CInt(p("Cod_pes"))))
+
+        Assert.Equal("10031", api.Postar("Pessoas/BuscaCodigoPessoaPorLogin", "{""loginportal"":""tales10031""}"))
+        Assert.Equal("0", api.Postar("Pessoas/BuscaCodigoPessoaPorLogin", "{""loginportal"":""ninguem10031""}"))
+
+        Dim pessoa = JObject.Parse(api.Postar("Pessoas/ConsultarPessoasPorChave", "{""codigo_pessoa"":10032}"))
+        Assert.Equal("Tales 10031 Ltda 12345678000190", $"{pessoa.GetValue("nome_pes", StringComparison.OrdinalIgnoreCase)} {pessoa.GetValue("cpf_pes", StringComparison.OrdinalIgnoreCase)}")
+    End Sub
 End Class
