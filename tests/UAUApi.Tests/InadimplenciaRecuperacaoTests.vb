@@ -29,8 +29,9 @@ Public Class InadimplenciaRecuperacaoTests
     ''' </summary>
     <Fact>
     Public Sub EtapaGeralEGravadaAlteradaEExcluidaSemObservacoes()
+        ' 10009 is the highest stage of this class, so the new stage (the highest number plus one) falls past all of them.
         api.Executar("INSERT INTO InadimpEtapaGeral (Num_ieg, DiasAtraso_ieg, TituloEtapa_ieg, Descr_ieg, UsrCad_ieg, DataCad_ieg, AtInat_ieg) VALUES " &
-                     "(10001, 10, 'Aviso', 'Enviar carta', '', '2024-01-01', 0), (10002, 20, 'Ligação', 'Ligar', '', '2024-01-01', 0), (10003, 40, 'Protesto', 'Protestar', '', '2024-01-01', 0)")
+                     "(10001, 10, 'Aviso', 'Enviar carta', '', '2024-01-01', 0), (10002, 20, 'Ligação', 'Ligar', '', '2024-01-01', 0), (10009, 40, 'Protesto', 'Protestar', '', '2024-01-01', 0)")
         api.Executar("INSERT INTO InadimpEtapaGeralObs (NumIeg_igo, Num_igo, Obs_igo, DataCad_igo, UsrCad_igo) VALUES (10002, 1, 'Horário comercial', '2024-01-01', '')")
 
         api.Postar("InadimplenciaRecuperacao/GravarEtapa", "{""numero_etapa"":0,""dias_atraso"":90,""titulo_etapa"":""Jurídico 10000"",""desc_etapa"":""Ação"",""ativo_inativo"":0}")
@@ -39,8 +40,8 @@ Public Class InadimplenciaRecuperacaoTests
         Assert.Equal(90, CInt(api.Executar("SELECT DiasAtraso_ieg FROM InadimpEtapaGeral WHERE TituloEtapa_ieg = 'Jurídico 10000' AND Num_ieg > 0")))
         Assert.Equal("15 Enviar e-mail", api.Executar("SELECT CAST(DiasAtraso_ieg AS VARCHAR(5)) + ' ' + Descr_ieg FROM InadimpEtapaGeral WHERE Num_ieg = 10001"))
         Assert.Equal("1", api.Postar("InadimplenciaRecuperacao/ExcluirEtapa", "{""numero_etapa"":10002}"))
-        Assert.Equal("0", api.Postar("InadimplenciaRecuperacao/ExcluirEtapa", "{""numero_etapa"":10003}"))
-        Assert.Equal(1, CInt(api.Executar("SELECT COUNT(*) FROM InadimpEtapaGeral WHERE Num_ieg IN (10002, 10003)")))
+        Assert.Equal("0", api.Postar("InadimplenciaRecuperacao/ExcluirEtapa", "{""numero_etapa"":10009}"))
+        Assert.Equal(1, CInt(api.Executar("SELECT COUNT(*) FROM InadimpEtapaGeral WHERE Num_ieg IN (10002, 10009)")))
     End Sub
 
     ''' <summary>A general stage's new observation takes the number after the stage's last; deleting it by its two-part key removes it.</summary>
