@@ -9,6 +9,13 @@ Public Class InadimplenciaRecuperacaoTests
     End Sub
 
     ''' <summary>
+    ''' A concluded recovery numbered above every recovery of this class, put in by whichever test runs first: a recovery
+    ''' opened under the highest number plus one then falls past them, whatever the order the tests run in.
+    ''' </summary>
+    Private Const RecuperacaoMaisAlta = "INSERT INTO InadimpRecup (Num_iep, Empresa_iep, Obra_iep, NumVend_iep, NumParc_iep, TipoPrc_iep, NumParcGer_iep, DataCad_iep, UsrCad_iep, Status_iep) " &
+        "SELECT 10019, 10000, 'R1001', 10019, 1, 'P', 1, '2024-01-01', '', 1 WHERE NOT EXISTS (SELECT 1 FROM InadimpRecup WHERE Num_iep = 10019)"
+
+    ''' <summary>
     ''' A sale overdue past an active stage's days opens a recovery under the next number, from its most overdue installment.
     ''' </summary>
     <Fact>
@@ -60,6 +67,7 @@ Public Class InadimplenciaRecuperacaoTests
     ''' <summary>An active recovery is cancelled (status 2).</summary>
     <Fact>
     Public Sub RecuperacaoAtivaMudaDeStatus()
+        api.Executar(RecuperacaoMaisAlta)
         api.Executar("INSERT INTO InadimpRecup (Num_iep, Empresa_iep, Obra_iep, NumVend_iep, NumParc_iep, TipoPrc_iep, NumParcGer_iep, DataCad_iep, UsrCad_iep, Status_iep) VALUES (10010, 10000, 'R1000', 10010, 1, 'P', 1, '2024-01-01', '', 0)")
 
         api.Postar("InadimplenciaRecuperacao/AlterarStatusRecuperacao", "{""codigo_recup"":10010,""status"":2}")
@@ -73,6 +81,7 @@ Public Class InadimplenciaRecuperacaoTests
     <Fact>
     Public Sub EtapaDaRecuperacaoEGravadaConcluidaEExcluidaSemObservacoes()
         api.Executar("INSERT INTO InadimpEtapaGeral (Num_ieg, DiasAtraso_ieg, TituloEtapa_ieg, Descr_ieg, UsrCad_ieg, DataCad_ieg, AtInat_ieg) VALUES (10005, 10, 'Aviso', 'Enviar carta', '', '2024-01-01', 0)")
+        api.Executar(RecuperacaoMaisAlta)
         api.Executar("INSERT INTO InadimpRecup (Num_iep, Empresa_iep, Obra_iep, NumVend_iep, NumParc_iep, TipoPrc_iep, NumParcGer_iep, DataCad_iep, UsrCad_iep, Status_iep) VALUES (10011, 10000, 'R1000', 10011, 1, 'P', 1, '2024-01-01', '', 0)")
 
         Assert.Equal("1", api.Postar("InadimplenciaRecuperacao/GravarInadimpEtapa", "{""codigo_recup"":10011,""codigoetapa_recup"":0,""codigoetapa_geral"":10005," &
@@ -121,6 +130,7 @@ Public Class InadimplenciaRecuperacaoTests
     <Fact>
     Public Sub RecuperacaoEtapasEObservacoesSaoConsultadas()
         api.Executar("INSERT INTO InadimpEtapaGeral (Num_ieg, DiasAtraso_ieg, TituloEtapa_ieg, Descr_ieg, UsrCad_ieg, DataCad_ieg, AtInat_ieg) VALUES (10008, 10, 'Cobrança 10008', 'Ligar', '', '2024-01-01', 0)")
+        api.Executar(RecuperacaoMaisAlta)
         api.Executar("INSERT INTO InadimpRecup (Num_iep, Empresa_iep, Obra_iep, NumVend_iep, NumParc_iep, TipoPrc_iep, NumParcGer_iep, DataCad_iep, UsrCad_iep, Status_iep) VALUES (10012, 10000, 'R1000', 10012, 1, 'P', 1, '2024-01-01', '', 0)")
         api.Executar("INSERT INTO InadimpEtapa (NumIep_ine, Num_ine, NumIeg_ine, DataInicio_ine, AtInat_ine, Descr_ine, Pendente_ine) VALUES (10012, 1, 10008, '2024-01-01', 1, 'Primeira', 0), (10012, 2, 10008, '2024-02-01', 0, 'Segunda', 0)")
         api.Executar("INSERT INTO InadimpEtapaObs (NumIep_ino, NumIne_ino, Num_ino, Obs_ino, DataCad_ino, UsrCad_ino) VALUES (10012, 1, 1, 'Avisado', '2024-01-02', ''), (10012, 2, 1, 'Ligado', '2024-02-02', '')")
@@ -142,6 +152,7 @@ Public Class InadimplenciaRecuperacaoTests
     ''' </summary>
     <Fact>
     Public Sub RecuperacaoSemParcelaEmContasReceberECancelada()
+        api.Executar(RecuperacaoMaisAlta)
         api.Executar("INSERT INTO InadimpRecup (Num_iep, Empresa_iep, Obra_iep, NumVend_iep, NumParc_iep, TipoPrc_iep, NumParcGer_iep, DataCad_iep, UsrCad_iep, Status_iep) VALUES " &
                      "(10013, 10000, 'R1000', 10013, 1, 'P', 1, '2024-01-01', '', 0), (10014, 10000, 'R1000', 10014, 1, 'P', 1, '2024-01-01', '', 0)")
         api.Executar("INSERT INTO ContasReceber (NumParc_Prc, Tipo_Prc, NumParcGer_Prc, Empresa_prc, Obra_Prc, NumVend_prc, Data_Prc, Valor_Prc) VALUES (1, 'P', 1, 10000, 'R1000', 10013, '2024-01-10', 1000)")
