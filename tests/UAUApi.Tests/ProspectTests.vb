@@ -42,7 +42,7 @@ Public Class ProspectTests
         Assert.Equal("Rua das Flores 1", $"{endereco("logradouro")} {endereco("enderecoProprio")}")
     End Sub
 
-    ''' <summary>A prospect's document is changed under its prospect and type, then deleted by them.</summary>
+    ''' <summary>A prospect's document is changed under its prospect and type (and read back), then deleted by them.</summary>
     <Fact>
     Public Sub DocumentoDoProspectEAlteradoEExcluido()
         api.Executar("INSERT INTO ProspectDoc (NumPpt_ppd, Tipo_ppd, Registro_ppd) VALUES (10060, 1, 'GO-1')")
@@ -50,13 +50,17 @@ Public Class ProspectTests
         api.Postar("Prospect/AlterarDocumentoProspect", "{""prospectdoc_info"": {""numProspect"": 10060, ""tipoProspect"": 1, ""registro"": ""GO-2"", " &
                    """orgaoEmissor"": ""SSP"", ""usuarioAlterou"": ""ana""}, ""atualizadocumento_pessoas"": false, ""usuario_logado"": ""ana""}")
         Assert.Equal("GO-2 SSP", api.Executar("SELECT Registro_ppd + ' ' + OrgaoEmissor_ppd FROM ProspectDoc WHERE NumPpt_ppd = 10060 AND Tipo_ppd = 1"))
+        Assert.Equal("true", api.Postar("Prospect/ExisteDocumentoCadastrado", "{""cod_prospect"": 10060, ""tipo_doc"": 1}"))
+        Assert.Equal({"GO-2"}, CType(JArray.Parse(api.Postar("Prospect/ConsultarDocumentosProspect", "{""cod_prospect"": 10060}"))(0), JObject)("Documentos").Skip(1).Select(Function(d) CStr(d("Registro_ppd"))))
 
         api.Postar("Prospect/ExcluirDocumentoProspectPorChave", "{""cod_prospect"": 10060, ""tipo_doc"": 1, ""atualizar_pessoas"": false, ""usuario_logado"": ""ana""}")
         Assert.Equal(0, CInt(api.Executar("SELECT COUNT(*) FROM ProspectDoc WHERE NumPpt_ppd = 10060")))
+        Assert.Equal("false", api.Postar("Prospect/ExisteDocumentoCadastrado", "{""cod_prospect"": 10060, ""tipo_doc"": 1}"))
     End Sub
 
     ''' <summary>
-    ''' A spouse (kinship 1) is saved as a dependent both ways, the prospect's row is changed, and deleting it deletes both.
+    ''' A spouse (kinship 1) is saved as a dependent both ways (the link then exists), the prospect's row is changed, and
+    ''' deleting it deletes both.
     ''' </summary>
     <Fact>
     Public Sub ConjugeEGravadoNosDoisSentidosAlteradoEExcluido()
@@ -66,17 +70,19 @@ Public Class ProspectTests
 
         dependente("GravarDependenteProspect", "1º Ofício")
         Assert.Equal(2, CInt(api.Executar("SELECT COUNT(*) FROM ProspectDependente WHERE (NumPpt_Pdep = 10061 AND NumPptDep_Pdep = 10062) OR (NumPpt_Pdep = 10062 AND NumPptDep_Pdep = 10061)")))
+        Assert.Equal("true", api.Postar("Prospect/ExisteVinculoDependente", "{""cod_prospect"": 10062, ""cod_dependente"": 10061}"))
 
         dependente("AlterarDependenteProspect", "2º Ofício")
         Assert.Equal("2º Ofício", api.Executar("SELECT Cartorio_Pdep FROM ProspectDependente WHERE NumPpt_Pdep = 10061 AND NumPptDep_Pdep = 10062"))
 
         api.Postar("Prospect/ExcluirDependenteProspect", "{""cod_prospect"": 10061, ""cod_dependente"": 10062, ""grau_parentesco"": 1, ""atualizar_pessoas"": false, ""usuario_logado"": ""ana""}")
         Assert.Equal(0, CInt(api.Executar("SELECT COUNT(*) FROM ProspectDependente WHERE NumPpt_Pdep IN (10061, 10062)")))
+        Assert.Equal("false", api.Postar("Prospect/ExisteVinculoDependente", "{""cod_prospect"": 10061, ""cod_dependente"": 10062}"))
     End Sub
 
     ''' <summary>
-    ''' A follow-up of a prospect's relationship is saved under the next number and given a comment (its user in capitals);
-    ''' one in a closed group is not deleted (GrupoFechado), one in an open group is (AcompanhamentoExcluido).
+    ''' A follow-up of a prospect's relationship is saved under the next number and given a comment (its user in capitals,
+    ''' read back); one in a closed group is not deleted (GrupoFechado), one in an open group is (AcompanhamentoExcluido).
     ''' </summary>
     <Fact>
     Public Sub AcompanhamentoEGravadoComentadoEExcluidoSoEmGrupoAberto()
@@ -89,6 +95,9 @@ Public Class ProspectTests
 
         api.Postar("Prospect/GravarComentarioAcompanhamento", "{""num_prosp"":10070,""num_grlc"":10070,""num_pgr"":1,""num_rlc"":1,""num_acomp"":2,""comentario"":""Cliente pediu proposta"",""usuario"":""ana""}")
         Assert.Equal("ANA", api.Executar("SELECT UsrCad_pca FROM ProspectComentAcomp WHERE NumProsp_ppa = 10070 AND NumPpa_pca = 2 AND Num_pca = 1 AND Comentario_pca = 'Cliente pediu proposta'"))
+        Dim chave = "{""num_prosp"":10070,""num_grlc"":10070,""num_pgr"":1,""num_rlc"":1,""num_acomp"":2}"
+        Assert.Equal("true", api.Postar("Prospect/VerificaComentariosNoAcompanhamento", chave))
+        Assert.Equal({"Cliente pediu proposta"}, CType(JArray.Parse(api.Postar("Prospect/ConsultarComentarioAcompanhamentoPorChaveOrdenadoPorData", chave))(0), JObject)("ProspectComentAcomp").Skip(1).Select(Function(c) CStr(c("Comentario_pca"))))
 
         Dim excluir = Function(grupo As Integer) api.Postar("Prospect/GerenciarExclusaoAcompanhamento", "{""num_prosp"":10070,""num_grlc"":10070,""num_pgr"":" & grupo & ",""num_rlc"":1,""num_acomp"":1,""usr_cod"":""ana""}")
         Assert.Equal("0", excluir(2))
@@ -97,8 +106,8 @@ Public Class ProspectTests
     End Sub
 
     ''' <summary>
-    ''' A responsible set on a prospect is stored on it with an open history row under the user in capitals; the history
-    ''' row is then closed with a note.
+    ''' A responsible set on a prospect is stored on it with an open history row under the user in capitals (both read
+    ''' back); the history row is then closed with a note.
     ''' </summary>
     <Fact>
     Public Sub ResponsavelDefinidoGeraHistoricoQueEAlterado()
@@ -107,6 +116,8 @@ Public Class ProspectTests
         api.Postar("Prospect/DefinirResponsavel", "{""cod_responsavel"":10083,""num_prosp"":10082,""usr_cad"":""ana""}")
         Assert.Equal(10083, CInt(api.Executar("SELECT CodPesRespons_ppt FROM Prospect WHERE Num_ppt = 10082")))
         Dim numero = CInt(api.Executar("SELECT Num_phr FROM ProspectHistoricoRespons WHERE NumProsp_phr = 10082 AND CodPesRespons_phr = 10083 AND UsrCad_phr = 'ANA' AND DataFim_phr IS NULL"))
+        Assert.Equal("10083", api.Postar("Prospect/RetornarResponsavelProspect", "{""cod_prospect"":10082}"))
+        Assert.Equal({numero}, CType(JArray.Parse(api.Postar("Prospect/ConsultarHistoricoResponsPorProspect", "{""num_prosp"":10082,""codpes_respons"":10083}"))(0), JObject)("ProspectHistoricoRespons").Skip(1).Select(Function(h) CInt(h("Num_phr"))))
 
         api.Postar("Prospect/AlterarProspectHistoricoRespons", "{""prospect_histinfo"":{""numprosp_phr"":10082,""num_phr"":" & numero & ",""codpesrespons_phr"":10083," &
                    """datacad_phr"":""2024-05-02"",""datafim_phr"":""2024-06-02"",""obs_phr"":""Trocou de loja"",""usrcad_phr"":""ANA""}}")
