@@ -26,7 +26,10 @@ Public Class IntegracaoSPCTests
         Assert.Contains("data de nascimento, endereço", JObject.Parse(texto).Value(Of String)("Mensagem"))
     End Sub
 
-    ''' <summary>An SPC record is deleted for a user with the right to delete in CRSPC, and kept (false) for one without.</summary>
+    ''' <summary>
+    ''' An SPC record is deleted for a user with the right to delete in CRSPC, and kept (false) for one without; the sale
+    ''' counts as sent to SPC while the record is there.
+    ''' </summary>
     <Fact>
     Public Sub RegistroSPCSoEExcluidoComDireitoDeExclusao()
         api.Executar("INSERT INTO Usuarios (Login_usr, Nome_usr) VALUES ('U10110', 'Com direito'), ('U10111', 'Sem direito')")
@@ -35,8 +38,11 @@ Public Class IntegracaoSPCTests
 
         Assert.Equal("false", api.Postar("IntegracaoSPC/ExcluirSPCSerasa", "{""numerosp_c"":10110,""usuario_logado"":""U10111""}"))
         Assert.Equal(1, CInt(api.Executar("SELECT COUNT(*) FROM SPCSerasa WHERE Num_spc = 10110")))
+        Dim enviada = Function() api.Postar("IntegracaoSPC/ExisteParcelaEnviadaSPC", "{""empresa"":10000,""obra"":""S1000"",""numero_venda"":10110}")
+        Assert.Equal("true", enviada())
 
         Assert.Equal("true", api.Postar("IntegracaoSPC/ExcluirSPCSerasa", "{""numerosp_c"":10110,""usuario_logado"":""U10110""}"))
         Assert.Equal(0, CInt(api.Executar("SELECT COUNT(*) FROM SPCSerasa WHERE Num_spc = 10110")))
+        Assert.Equal("false", enviada())
     End Sub
 End Class
