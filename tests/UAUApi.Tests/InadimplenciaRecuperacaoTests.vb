@@ -162,4 +162,23 @@ Public Class InadimplenciaRecuperacaoTests
         Assert.Equal(0, CInt(api.Executar("SELECT Status_iep FROM InadimpRecup WHERE Num_iep = 10013")))
         Assert.Equal(2, CInt(api.Executar("SELECT Status_iep FROM InadimpRecup WHERE Num_iep = 10014")))
     End Sub
+
+    ''' <summary>
+    ''' The general stages in use: the active ones and the inactive ones an active stage of a recovery of the works asked
+    ''' for still uses; and the users responsible for active stages, by name.
+    ''' </summary>
+    <Fact>
+    Public Sub EtapasEmUsoEResponsaveisSaoConsultados()
+        api.Executar(RecuperacaoMaisAlta)
+        api.Executar("INSERT INTO Usuarios (Login_usr, Nome_usr) VALUES ('U10016', 'Responsavel 10016')")
+        api.Executar("INSERT INTO InadimpEtapaGeral (Num_ieg, DiasAtraso_ieg, TituloEtapa_ieg, Descr_ieg, UsrCad_ieg, DataCad_ieg, AtInat_ieg) VALUES (10000, 5, 'Antiga 10000', 'Carta antiga', '', '2024-01-01', 1)")
+        api.Executar("INSERT INTO InadimpRecup (Num_iep, Empresa_iep, Obra_iep, NumVend_iep, NumParc_iep, TipoPrc_iep, NumParcGer_iep, DataCad_iep, UsrCad_iep, Status_iep) VALUES (10015, 10000, 'R1000', 10015, 1, 'P', 1, '2024-01-01', '', 0)")
+        api.Executar("INSERT INTO InadimpEtapa (NumIep_ine, Num_ine, NumIeg_ine, DataInicio_ine, AtInat_ine, UsrResp_ine, Descr_ine, Pendente_ine) VALUES (10015, 1, 10000, '2024-01-01', 0, 'U10016', 'Carta', 0)")
+
+        Dim etapas = Linhas(api.Postar("InadimplenciaRecuperacao/EtapasGeraisAtivasEUtilizadas", "{""listaemp_obr"":""10000|R1000""}")).Select(Function(l) CInt(l("Num_ieg"))).ToList()
+        Assert.Contains(10000, etapas)
+        Assert.DoesNotContain(10007, etapas)
+
+        Assert.Equal({"U10016"}, Linhas(api.Postar("InadimplenciaRecuperacao/ConsultarResponsaveis", "{""nome_responsavel"":""Responsavel 10016""}")).Select(Function(l) CStr(l("Login_usr"))))
+    End Sub
 End Class
