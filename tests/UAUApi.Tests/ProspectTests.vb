@@ -139,4 +139,24 @@ Public Class ProspectTests
         Assert.Equal("2", api.Postar("Prospect/ExcluirProspect", "{""num_ppt"":10081}"))
         Assert.Equal(1, CInt(api.Executar("SELECT COUNT(*) FROM Prospect WHERE Num_ppt = 10081")))
     End Sub
+
+    ''' <summary>
+    ''' A prospect read by code with its phones, the person it became (-1 for one that became none), and whether another
+    ''' prospect already has an e-mail (the prospect itself not counting).
+    ''' </summary>
+    <Fact>
+    Public Sub ProspectConsultadoComTelefonesPessoaEEmailRepetido()
+        api.Executar("INSERT INTO Prospect (Num_ppt, Nome_ppt, Tipo_ppt, DataCad_ppt, UsrCad_ppt, CodPes_ppt, Email_ppt) VALUES " &
+                     "(10084, 'Ivo Brito', 0, '2024-05-02', 'ANA', 10085, 'ivo10084@exemplo.com.br'), (10086, 'Lia Brito', 0, '2024-05-02', 'ANA', NULL, 'lia10086@exemplo.com.br')")
+        api.Executar("INSERT INTO ProspectTel (NumProsp_ptl, Fone_ptl, DDD_ptl, Tipo_ptl, Principal_ptl) VALUES (10084, '32210084', '62', 0, 1)")
+        Dim tabela = Function(rota As String, corpo As String) CType(JArray.Parse(api.Postar("Prospect/" & rota, corpo))(0), JObject).Properties().First().Value.Skip(1)
+
+        Assert.Equal({"Ivo Brito"}, tabela("ConsultarProspectPorCodigo", "{""cod_prospect"":10084}").Select(Function(p) CStr(p("Nome_ppt"))))
+        Assert.Equal({"32210084"}, tabela("ConsultarTelefonePorProspect", "{""num_prosp"":10084}").Select(Function(t) CStr(t("Fone_ptl"))))
+        Assert.Equal("10085", api.Postar("Prospect/RetornaCodPessoaPorCodProspect", "{""cod_prospect"":10084}"))
+        Assert.Equal("-1", api.Postar("Prospect/RetornaCodPessoaPorCodProspect", "{""cod_prospect"":10086}"))
+
+        Assert.Equal("true", api.Postar("Prospect/ExisteProspectComEsteEmail", "{""num_ppt"":10086,""email_ppt"":""ivo10084@exemplo.com.br""}"))
+        Assert.Equal("false", api.Postar("Prospect/ExisteProspectComEsteEmail", "{""num_ppt"":10084,""email_ppt"":""ivo10084@exemplo.com.br""}"))
+    End Sub
 End Class
