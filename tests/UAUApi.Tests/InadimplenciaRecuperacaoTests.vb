@@ -106,7 +106,7 @@ Public Class InadimplenciaRecuperacaoTests
     End Function
 
     ''' <summary>
-    ''' The general stages read by number and by state (active ones only), and their observations by stage and by key.
+    ''' The general stages read by number and by state (active ones only), and their observations by stage, by key and all.
     ''' </summary>
     <Fact>
     Public Sub EtapasGeraisEObservacoesSaoConsultadas()
@@ -121,6 +121,7 @@ Public Class InadimplenciaRecuperacaoTests
 
         Assert.Equal({"Primeira", "Segunda"}, Linhas(api.Postar("InadimplenciaRecuperacao/ConsultarObservacoesPorEtapa", "{""cod_etapa"":10006}")).Select(Function(l) CStr(l("Obs_igo"))))
         Assert.Equal({"Segunda"}, Linhas(api.Postar("InadimplenciaRecuperacao/ConsultarObservacaoEtapaPorChavePrimaria", "{""num_igo"":2,""num_ieg_igo"":10006}")).Select(Function(l) CStr(l("Obs_igo"))))
+        Assert.Equal({"Primeira", "Segunda"}, Linhas(api.Postar("InadimplenciaRecuperacao/ConsultarObservacoes", "")).Where(Function(l) CInt(l("NumIeg_igo")) = 10006).Select(Function(l) CStr(l("Obs_igo"))))
     End Sub
 
     ''' <summary>
