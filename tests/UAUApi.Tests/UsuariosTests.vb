@@ -96,4 +96,17 @@ Public Class UsuariosTests
         Dim usuario = JObject.Parse(api.Postar("Usuarios/RetornaUsuario", "{""usuario"":""U100151"",""usuarioLogado"":""U100150""}"))
         Assert.Equal("Inativo Compras 10015 True", $"{usuario("Usuario")("Nome_usr")} {usuario("Usuario")("Descr_cad")} {usuario("permissaoEdit")}")
     End Sub
+
+    ''' <summary>The companies and works of a user, all of them or those whose work's code or name holds the text asked for.</summary>
+    <Fact>
+    Public Sub EmpresasEObrasDoUsuarioFiltradasPelaObra()
+        api.Executar("INSERT INTO Empresas (Codigo_emp, Desc_emp) VALUES (10013, 'Treze')")
+        api.Executar("INSERT INTO Obras (Empresa_obr, Cod_obr, Descr_obr, Status_obr, Uf_obr) VALUES (10013, 'V1000', 'Torre Azul', 0, 'GO'), (10013, 'V1001', 'Casa Verde', 0, 'GO')")
+        api.Executar("INSERT INTO ObrUsr (Usr_uo, Emp_uo, Obr_uo) VALUES ('U10017', 10013, 'V1000'), ('U10017', 10013, 'V1001')")
+        Dim obras = Function(filtro As String) JArray.Parse(api.Postar("Usuarios/SelecionarTodasEmpresasObrasPorUsuario", "{""usuario"":""U10017""" & filtro & "}")).
+            Select(Function(o) $"{o("Codigo_emp")} {o("Cod_obr")} {o("Descr_obr")}").OrderBy(Function(o) o)
+
+        Assert.Equal({"10013 V1000 Torre Azul", "10013 V1001 Casa Verde"}, obras(""))
+        Assert.Equal({"10013 V1001 Casa Verde"}, obras(",""Obra"":""verde"""))
+    End Sub
 End Class
