@@ -158,11 +158,14 @@ namespace SqlServerStandIn
                 if (previous.Is("UNION") || previous.Is("ALL") || previous.Is("EXCEPT") || previous.Is("INTERSECT")) return true;
                 if (first.Is("INSERT") && !selectSeen && !current.Any(x => x.Is("VALUES"))) return true;
                 if (first.Is("CREATE") || first.Is("ALTER")) return true;
+                // WITH name AS (...) [, ...] SELECT: the common table expressions' statement.
+                if (first.Is("WITH") && !selectSeen && (current.Any(x => x.Is("INSERT")) || previous.IsSymbol(")") && !current.Any(x => x.Is("UPDATE") || x.Is("DELETE")))) return true;
                 return false;
             }
-            if (t.Is("SET")) return first.Is("UPDATE") && !setSeen;
+            if (t.Is("SET")) return (first.Is("UPDATE") || first.Is("WITH") && current.Any(x => x.Is("UPDATE"))) && !setSeen;
             if (t.Is("IF")) return previous.Is("TABLE") || previous.Is("VIEW") || previous.Is("INDEX");
-            if (t.Is("DELETE") || t.Is("UPDATE") || t.Is("INSERT")) return first.Is("CREATE") && !current.Any(x => x.Is("TABLE"));
+            if (t.Is("DELETE") || t.Is("UPDATE") || t.Is("INSERT"))
+                return first.Is("CREATE") && !current.Any(x => x.Is("TABLE")) || first.Is("WITH") && !selectSeen && previous.IsSymbol(")");
             return false;
         }
 
@@ -212,14 +215,14 @@ namespace SqlServerStandIn
                     tokens.RemoveAt(asAt + 1);
                 }
             }
-            tokens = DeleteJoin(tokens);
-            tokens = UpdateJoin(tokens);
+            tokens = AfterWith(tokens, DeleteJoin);
+            tokens = AfterWith(tokens, UpdateJoin);
             tokens = Apply(tokens, columns);
             tokens = NestedJoins(tokens);
             tokens = EqualsAliases(tokens);
             tokens = ForXml(tokens);
             tokens = Top(tokens);
-            tokens = Output(tokens);
+            tokens = AfterWith(tokens, Output);
             tokens = OffsetFetch(tokens);
             MarkConcatenation(tokens, variable);
             var sb = new StringBuilder();
@@ -237,6 +240,22 @@ namespace SqlServerStandIn
                 prev = t;
             }
             return sb.ToString();
+        }
+
+        /// <summary>A pass that reads the statement from its first word, run on the statement after its common table expressions
+        /// (WITH name AS (...), ... DELETE/UPDATE/INSERT/SELECT), which stay before it.</summary>
+        private static List<SqlToken> AfterWith(List<SqlToken> t, Func<List<SqlToken>, List<SqlToken>> pass)
+        {
+            if (t.Count == 0 || !t[0].Is("WITH")) return pass(t);
+            int depth = 0, at = 1;
+            for (; at < t.Count; at++)
+            {
+                if (t[at].IsSymbol("(")) depth++;
+                else if (t[at].IsSymbol(")")) depth--;
+                else if (depth == 0 && (t[at].Is("SELECT") || t[at].Is("INSERT") || t[at].Is("UPDATE") || t[at].Is("DELETE"))) break;
+            }
+            if (at == t.Count) return t;
+            return t.GetRange(0, at).Concat(pass(t.GetRange(at, t.Count - at))).ToList();
         }
 
         internal static int Close(List<SqlToken> tokens, int open)
