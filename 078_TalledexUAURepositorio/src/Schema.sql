@@ -13778,6 +13778,22 @@ CREATE TABLE [TranspSi] (
     [ItemItensContrato_TransSi] SMALLINT,
     PRIMARY KEY ([Num_TransSi])
 );
+CREATE TABLE [Transporte] (
+    [Empresa_Trans] SMALLINT,
+    [Numcot_trans] INT,
+    [CodIns_trans] VARCHAR(10),
+    [CapIns_Trans] VARCHAR(30),
+    [CondPag_trans] TINYINT,
+    [CodForn_trans] INT,
+    [CodEmp_trans] INT,
+    [Datavenc_trans] DATETIME,
+    [Valor_trans] NUMERIC(18,6),
+    [Diluido_trans] TINYINT,
+    [HistLanc_Trans] VARCHAR(500),
+    [CategMovFin_Trans] VARCHAR(5),
+    [HistLancPago_Trans] VARCHAR(500),
+    PRIMARY KEY ([CapIns_Trans], [CodForn_trans], [CodIns_trans], [CondPag_trans], [Empresa_Trans], [Numcot_trans])
+);
 CREATE TABLE [TransporteConf] (
     [Empresa_Trans] SMALLINT,
     [Obra_trans] VARCHAR(5),
