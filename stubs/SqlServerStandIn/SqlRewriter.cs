@@ -221,7 +221,7 @@ namespace SqlServerStandIn
             tokens = NestedJoins(tokens);
             tokens = EqualsAliases(tokens);
             tokens = ForXml(tokens);
-            tokens = Top(tokens);
+            tokens = Top(CompoundMembers(tokens));
             tokens = AfterWith(tokens, Output);
             tokens = OffsetFetch(tokens);
             MarkConcatenation(tokens, variable);
@@ -750,6 +750,21 @@ namespace SqlServerStandIn
                 expression.Add(alias);
                 r.InsertRange(start, expression);
                 if (start > i + 1) i = start - 1;
+            }
+            return r;
+        }
+
+        /// <summary>UNION/EXCEPT/INTERSECT [ALL] ( SELECT ... ): SQLite takes no parentheses around a member, so the member becomes
+        /// SELECT * FROM ( SELECT ... ), which keeps its own TOP and ORDER BY.</summary>
+        private static List<SqlToken> CompoundMembers(List<SqlToken> t)
+        {
+            var r = new List<SqlToken>();
+            for (int i = 0; i < t.Count; i++)
+            {
+                r.Add(t[i]);
+                bool compound = t[i].Is("UNION") || t[i].Is("EXCEPT") || t[i].Is("INTERSECT") || (t[i].Is("ALL") && i > 0 && t[i - 1].Is("UNION"));
+                if (compound && i + 2 < t.Count && t[i + 1].IsSymbol("(") && (t[i + 2].Is("SELECT") || t[i + 2].IsSymbol("(")))
+                    r.AddRange(Tokenize("SELECT * FROM"));
             }
             return r;
         }
