@@ -343,6 +343,8 @@ namespace SqlServerStandIn
                         continue;
                     }
                 }
+                // Query hints: OPTION (MAXRECURSION 0, RECOMPILE, ...) at the end of a query.
+                if (k.Is("OPTION") && call) { i = Close(t, i + 1); continue; }
                 if (k.Is("GETDATE") || k.Is("CURRENT_TIMESTAMP")) { r.Add(new SqlToken(TokenKind.Word, "GETDATE")); r.Add(Sym("(")); r.Add(Sym(")")); continue; }
                 if (k.Is("COLLATE") && i + 1 < t.Count) { r.Add(k); r.Add(new SqlToken(TokenKind.Word, "NOCASE")); i++; continue; }
                 if (k.IsSymbol("(") && i + 2 < t.Count && t[i + 1].Is("MAX") && t[i + 2].IsSymbol(")")) { i += 2; continue; }
