@@ -2,7 +2,8 @@
 ' row takes the number the database gives it, and its materials are tied to that number, whether saved one
 ' insert at a time or queued in one batch. An input put in a budget composition (025 GerOrcamento) takes
 ' what the caller leaves out from the input's register, and its unit goes into the budget. A budget service's
-' follow-up counts as outside its period by month.
+' follow-up counts as outside its period by month. The months of a period (025 GerGestaoFechamentoObras) come
+' each with the works still open in it, a closed month with none.
 Imports Talledex.UAU.Repositorio
 
 <Collection("Banco")>
@@ -75,5 +76,19 @@ Public Class ObrasTests
             adaptador.Fill(gravado)
         End Using
         Assert.Equal("2.0000000000 12.5000000000 3 1 m3", String.Join(" ", gravado.Rows.Cast(Of DataRow)().Single().ItemArray.Select(Function(v) Convert.ToString(v, Globalization.CultureInfo.InvariantCulture))))
+    End Sub
+
+    <Fact>
+    Public Sub MesFechadoDaObraVoltaSemObraNosMesesDoPeriodo()
+        _banco.Executar("INSERT INTO Obras (Empresa_obr, Cod_obr, Descr_obr, Dtini_obr, Dtfim_obr, Status_obr) VALUES (31, 'FO1', 'Fechamento', '2025-12-01', '2026-12-31', 0);
+                         INSERT INTO ObrUsr (Usr_uo, Obr_uo, Emp_uo) VALUES ('fech', 'FO1', 31);
+                         INSERT INTO Volta (Empresa_vo, Obra_vo, Mes_vo) VALUES (31, 'FO1', '2026-02-01')")
+        Dim meses As New List(Of String)
+        Dim rs = New Talledex.UAU.Obras.GerGestaoFechamentoObras().ConsultarObrasAbertasNoPeriodo("fech", #1/1/2026#, #3/10/2026#)
+        While Not rs.EOF
+            meses.Add($"{CDate(rs.Fields("MesRef").Value):MM} {rs.Fields("CodigoObra").Value}")
+            rs.MoveNext()
+        End While
+        Assert.Equal({"01 FO1", "02 ", "03 FO1"}, meses.OrderBy(Function(m) m))
     End Sub
 End Class
