@@ -204,6 +204,17 @@ namespace SqlServerStandIn
             if (statement.Any(t => t.Is("APPLY")))
                 try { cmd.Prepare(); }
                 catch (SqliteException e) when (e.Message.StartsWith("SQLite Error 1: 'no such column")) { cmd.CommandText = SqlRewriter.Rewrite(statement, variable, _dayFirst, q => Columns(q, vars)); }
+            // An unqualified column of an ON that a table joined after it repeats is read in the tables joined up to that ON, as SQL Server does.
+            if (statement.Any(t => t.Is("ON")))
+                for (int tries = 0; tries < 10; tries++)
+                    try { cmd.Prepare(); break; }
+                    catch (SqliteException e) when (e.Message.StartsWith("SQLite Error 1: 'ambiguous column name: ") && !e.Message.Substring(40).TrimEnd('.', '\'').Contains("."))
+                    {
+                        var qualified = SqlRewriter.OnScope(statement, e.Message.Substring(40).TrimEnd('.', '\''), TableColumns);
+                        if (qualified == null) break;
+                        statement = qualified;
+                        cmd.CommandText = SqlRewriter.Rewrite(statement, variable, _dayFirst);
+                    }
             foreach (var name in statement.Where(t => t.Kind == TokenKind.Variable).Select(t => t.Text).Distinct(StringComparer.OrdinalIgnoreCase))
             {
                 object v;
@@ -212,6 +223,19 @@ namespace SqlServerStandIn
                     if (!cmd.Parameters.Contains(variant)) cmd.Parameters.AddWithValue(variant, SqlValues.ToSqlite(v));
             }
             return cmd;
+        }
+
+        /// <summary>The columns of a table or view of the database or of the session.</summary>
+        private ICollection<string> TableColumns(string table)
+        {
+            var names = new HashSet<string>(StringComparer.OrdinalIgnoreCase);
+            using (var cmd = _db.CreateCommand())
+            {
+                cmd.CommandText = "SELECT name FROM pragma_table_info(@t) UNION ALL SELECT name FROM pragma_table_info(@t, 'temp')";
+                cmd.Parameters.AddWithValue("@t", table);
+                using (var reader = cmd.ExecuteReader()) while (reader.Read()) names.Add(reader.GetString(0));
+            }
+            return names;
         }
 
         /// <summary>The names of a query's columns; each column of a table it reads that no table of its own holds (a correlated

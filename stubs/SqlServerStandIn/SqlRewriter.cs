@@ -242,6 +242,61 @@ namespace SqlServerStandIn
             return sb.ToString();
         }
 
+        private static readonly HashSet<string> AfterTable = new HashSet<string>(StringComparer.OrdinalIgnoreCase)
+        {
+            "ON", "JOIN", "INNER", "LEFT", "RIGHT", "FULL", "CROSS", "OUTER", "APPLY", "WHERE", "GROUP", "ORDER", "HAVING", "UNION",
+            "EXCEPT", "INTERSECT", "WITH", "OPTION", "FOR", "SET", "PIVOT", "UNPIVOT"
+        };
+
+        /// <summary>An unqualified column of a join's ON that a table joined after it repeats: SQL Server reads it in the tables
+        /// joined up to that ON, SQLite in all of them (ambiguous). Each such column is qualified with the one table up to its ON
+        /// that has it (columnsOf: a table's columns); null when none is.</summary>
+        internal static List<SqlToken> OnScope(List<SqlToken> input, string column, Func<string, ICollection<string>> columnsOf)
+        {
+            var t = new List<SqlToken>(input);
+            var tables = new Dictionary<int, List<string[]>>(); // per depth, the tables of its FROM so far: { table (null: a subquery), alias }
+            var from = new HashSet<int>();
+            int depth = 0, on = -1, sub = -1;
+            bool changed = false;
+            for (int i = 0; i < t.Count; i++)
+            {
+                var k = t[i];
+                if (k.IsSymbol("(")) { depth++; continue; }
+                if (k.IsSymbol(")")) { if (on == depth) on = -1; if (sub == depth) sub = -1; depth--; continue; }
+                if (k.Is("SELECT")) { tables[depth] = new List<string[]>(); from.Remove(depth); if (on >= 0 && depth > on && sub < 0) sub = depth; continue; }
+                if (k.Is("WHERE") || k.Is("GROUP") || k.Is("ORDER") || k.Is("HAVING") || k.Is("UNION") || k.Is("EXCEPT") || k.Is("INTERSECT")) { from.Remove(depth); if (on == depth) on = -1; continue; }
+                if (k.Is("FROM") || k.Is("JOIN") || k.Is("APPLY") || (k.IsSymbol(",") && from.Contains(depth) && (on < 0 || on == depth)))
+                {
+                    if (k.Is("FROM")) from.Add(depth);
+                    if (on == depth) on = -1;
+                    if (!tables.ContainsKey(depth) || i + 1 >= t.Count) continue;
+                    int j = i + 1;
+                    string table = null;
+                    if (t[j].IsSymbol("(")) j = Close(t, j);
+                    else if (t[j].Kind == TokenKind.Word || t[j].Kind == TokenKind.Name)
+                    {
+                        while (j + 2 < t.Count && t[j + 1].IsSymbol(".")) j += 2;
+                        table = t[j].Text;
+                    }
+                    else continue;
+                    string alias = table;
+                    if (j + 2 < t.Count && t[j + 1].Is("AS")) alias = t[j + 2].Text;
+                    else if (j + 1 < t.Count && (t[j + 1].Kind == TokenKind.Name || t[j + 1].Kind == TokenKind.Word && !AfterTable.Contains(t[j + 1].Text))) alias = t[j + 1].Text;
+                    tables[depth].Add(new[] { table, alias });
+                    continue;
+                }
+                if (k.Is("ON") && tables.ContainsKey(depth)) { on = depth; continue; }
+                if (on < 0 || depth < on || sub >= 0 || !k.Text.Equals(column, StringComparison.OrdinalIgnoreCase) || (k.Kind != TokenKind.Word && k.Kind != TokenKind.Name)) continue;
+                if ((i > 0 && t[i - 1].IsSymbol(".")) || (i + 1 < t.Count && (t[i + 1].IsSymbol(".") || t[i + 1].IsSymbol("(")))) continue;
+                var having = tables[on].Where(x => x[0] != null && columnsOf(x[0]).Contains(column)).ToList();
+                if (having.Count != 1) continue;
+                t.InsertRange(i, new[] { new SqlToken(TokenKind.Name, having[0][1]), Sym(".") });
+                i += 2;
+                changed = true;
+            }
+            return changed ? t : null;
+        }
+
         /// <summary>A pass that reads the statement from its first word, run on the statement after its common table expressions
         /// (WITH name AS (...), ... DELETE/UPDATE/INSERT/SELECT), which stay before it.</summary>
         private static List<SqlToken> AfterWith(List<SqlToken> t, Func<List<SqlToken>, List<SqlToken>> pass)
