@@ -811,17 +811,19 @@ namespace SqlServerStandIn
             return r;
         }
 
-        /// <summary>UNION/EXCEPT/INTERSECT [ALL] ( SELECT ... ): SQLite takes no parentheses around a member, so the member becomes
-        /// SELECT * FROM ( SELECT ... ), which keeps its own TOP and ORDER BY.</summary>
+        /// <summary>( SELECT ... ) UNION/EXCEPT/INTERSECT [ALL] ( SELECT ... ): SQLite takes no parentheses around a member, so the
+        /// member becomes SELECT * FROM ( SELECT ... ), which keeps its own TOP and ORDER BY.</summary>
         private static List<SqlToken> CompoundMembers(List<SqlToken> t)
         {
+            Func<int, bool> compound = k => k >= 0 && k < t.Count && (t[k].Is("UNION") || t[k].Is("EXCEPT") || t[k].Is("INTERSECT") || (t[k].Is("ALL") && k > 0 && t[k - 1].Is("UNION")));
             var r = new List<SqlToken>();
             for (int i = 0; i < t.Count; i++)
             {
-                r.Add(t[i]);
-                bool compound = t[i].Is("UNION") || t[i].Is("EXCEPT") || t[i].Is("INTERSECT") || (t[i].Is("ALL") && i > 0 && t[i - 1].Is("UNION"));
-                if (compound && i + 2 < t.Count && t[i + 1].IsSymbol("(") && (t[i + 2].Is("SELECT") || t[i + 2].IsSymbol("(")))
+                // A member in parentheses: after the operator, or first (at the statement's start or an opening parenthesis) with the operator after it.
+                if (t[i].IsSymbol("(") && i + 1 < t.Count && (t[i + 1].Is("SELECT") || t[i + 1].IsSymbol("("))
+                    && (compound(i - 1) || ((i == 0 || t[i - 1].IsSymbol("(")) && compound(Close(t, i) + 1))))
                     r.AddRange(Tokenize("SELECT * FROM"));
+                r.Add(t[i]);
             }
             return r;
         }
