@@ -50,4 +50,24 @@ Public Class AtendimentoTests
         Assert.Equal("2 Demorou", $"{linha("Avaliacao_aa")} {linha("Descr_aa")}")
         Assert.Equal(1L, CLng(api.Executar("SELECT COUNT(*) FROM AvaliacaoAtendimento WHERE Num_aa = 14000")))
     End Sub
+
+    ''' <summary>AlterarResponsPend moves a pendency to another person: the old one goes, a new one with the same text and launch time is theirs, its workflow step and notes follow; an unknown pendency answers false.</summary>
+    <Fact>
+    Public Sub TransfereAPendencia()
+        api.Executar("INSERT INTO Usuarios (Login_usr, Nome_usr, RepresentaGrupo_usr, RepresentaDepartamento_usr) VALUES ('depois14', 'Novo Responsavel', 0, 0)")
+        api.Executar("INSERT INTO Pendencia (QuemR_Pen, QdoL_pen, Num_pen, Desc_pen, QuemL_pen, DtPrev_pen, Status_pen, ComEmail_pen, NumDoc_pen, Empresa_pen) " &
+            "VALUES ('antes14', '2026-04-01 09:00:00', 14001, 'Vistoria 14001', 'lanc14', '2026-04-10', 0, 0, '14001', 1)")
+        api.Executar("INSERT INTO PassoWorkflowPend (NumVtwf_pwfp, NumPasso_pwfp, UsrResp_pwfp, QuemRPen_pwfp, QdoLPen_pwfp, NumPen_pwfp) VALUES (14001, 1, 'antes14', 'antes14', '2026-04-01 09:00:00', 14001)")
+        api.Executar("INSERT INTO PendenciaObs (Num_pdo, QuemRPen_pdo, QdoLPen_pdo, NumPen_pdo, UsrCad_pdo, Obs_pdo, DataCad_pdo, VisivelUAUweb_pdo, Tipo_pdo) " &
+            "VALUES (1, 'antes14', '2026-04-01 09:00:00', 14001, 'lanc14', 'Levar escada', '2026-04-01 09:30:00', 0, 0)")
+
+        Assert.Equal("true", api.Postar("Atendimento/AlterarResponsPend", "{""num_pend"":14001,""quem_r"":""antes14"",""qdo_l"":""2026-04-01T09:00:00"",""novo_resp"":""depois14""}"))
+        Assert.Equal(0L, CLng(api.Executar("SELECT COUNT(*) FROM Pendencia WHERE QuemR_Pen = 'antes14'")))
+        Dim num = api.Executar("SELECT Num_pen FROM Pendencia WHERE QuemR_Pen = 'depois14' AND Desc_pen = 'Vistoria 14001' AND QdoL_pen = '2026-04-01 09:00:00'")
+        Assert.NotNull(num)
+        Assert.Equal(CLng(num), CLng(api.Executar("SELECT NumPen_pwfp FROM PassoWorkflowPend WHERE NumVtwf_pwfp = 14001 AND QuemRPen_pwfp = 'depois14'")))
+        Assert.Equal("Levar escada", api.Executar($"SELECT Obs_pdo FROM PendenciaObs WHERE QuemRPen_pdo = 'depois14' AND NumPen_pdo = {num}"))
+
+        Assert.Equal("false", api.Postar("Atendimento/AlterarResponsPend", "{""num_pend"":14001,""quem_r"":""antes14"",""qdo_l"":""2026-04-01T09:00:00"",""novo_resp"":""depois14""}"))
+    End Sub
 End Class
