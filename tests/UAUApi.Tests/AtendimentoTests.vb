@@ -1,3 +1,4 @@
+Imports System.Net
 Imports Newtonsoft.Json.Linq
 
 <Collection("Api")>
@@ -69,5 +70,26 @@ Public Class AtendimentoTests
         Assert.Equal("Levar escada", api.Executar($"SELECT Obs_pdo FROM PendenciaObs WHERE QuemRPen_pdo = 'depois14' AND NumPen_pdo = {num}"))
 
         Assert.Equal("false", api.Postar("Atendimento/AlterarResponsPend", "{""num_pend"":14001,""quem_r"":""antes14"",""qdo_l"":""2026-04-01T09:00:00"",""novo_resp"":""depois14""}"))
+    End Sub
+
+    ''' <summary>GerarPendencia writes a pendency for a UAU user, launched today by the API's login, and answers its number; an unknown user gets no pendency.</summary>
+    <Fact>
+    Public Sub GeraPendenciaParaUmUsuario()
+        api.Permitir("GEPENDEN")
+        api.Executar("INSERT INTO Usuarios (Login_usr, Nome_usr, RepresentaGrupo_usr, RepresentaDepartamento_usr) VALUES ('dest14', 'Destino', 0, 0)")
+        api.Executar("INSERT INTO CategoriasDeComentario (Codigo_cger, Desc_cger) VALUES ('PD14000', 'Medicao 14000')")
+        Dim pedido = Function(usuario As String) "{""usuariouau_destino"":""" & usuario & """,""data_prevista"":""2026-05-20T00:00:00"",""data_aviso"":""2026-05-18T00:00:00""," &
+            """hora_aviso"":""2026-05-18T08:30:00"",""mensagem"":""Conferir medicao 14000"",""categoria"":""PD14000""}"
+
+        Dim texto = api.Postar("Atendimento/GerarPendencia", pedido("dest14"))
+        Assert.True(JObject.Parse(texto).Value(Of Boolean)("Sucesso"), texto)
+        Dim num = api.Executar("SELECT Num_pen FROM Pendencia WHERE QuemR_Pen = 'dest14' AND QuemL_pen = '' AND Desc_pen = 'Conferir medicao 14000' AND CodCateg_pen = 'PD14000' AND DtPrev_pen = '2026-05-20'")
+        Assert.NotNull(num)
+        Assert.Contains(CStr(num), texto)
+
+        Dim resposta = api.Cliente.PostAsync("api/v1/Atendimento/GerarPendencia", New StringContent(pedido("ninguem14"), Text.Encoding.UTF8, "application/json")).Result
+        Assert.Equal(HttpStatusCode.BadRequest, resposta.StatusCode)
+        Assert.Equal("O usuário UAU de destino 'ninguem14' é inválido, inexistente ou está inativo.", resposta.Content.ReadAsStringAsync().Result.Trim())
+        Assert.Equal(0L, CLng(api.Executar("SELECT COUNT(*) FROM Pendencia WHERE QuemR_Pen = 'ninguem14'")))
     End Sub
 End Class
