@@ -92,4 +92,19 @@ Public Class AtendimentoTests
         Assert.Equal("O usuário UAU de destino 'ninguem14' é inválido, inexistente ou está inativo.", resposta.Content.ReadAsStringAsync().Result.Trim())
         Assert.Equal(0L, CLng(api.Executar("SELECT COUNT(*) FROM Pendencia WHERE QuemR_Pen = 'ninguem14'")))
     End Sub
+
+    ''' <summary>ManterPendencia writes a new pendency (number 0) under the next number of its responsible and launch time, and answers false, writing nothing, for one that has a number.</summary>
+    <Fact>
+    Public Sub MantemPendenciaNova()
+        api.Executar("INSERT INTO Pendencia (QuemR_Pen, QdoL_pen, Num_pen, Desc_pen, QuemL_pen, DtPrev_pen, Status_pen, ComEmail_pen, NumDoc_pen, Empresa_pen) " &
+            "VALUES ('mant14', '2026-06-01 08:00:00', 1, 'Primeira 14', 'lanc14', '2026-06-05', 0, 0, '', 1)")
+        Dim pedido = Function(num As Integer, texto As String) "{""pend_info"":{""quemr_pen"":""mant14"",""qdol_pen"":""2026-06-01T08:00:00"",""num_pen"":" & num & ",""desc_pen"":""" & texto & """," &
+            """queml_pen"":""lanc14"",""dtprev_pen"":""2026-06-09T00:00:00"",""status_pen"":0,""comemail_pen"":0,""numdoc_pen"":"""",""empresa_pen"":1,""dtaviso_pen"":""2026-06-08T00:00:00"",""hraviso_pen"":""2026-06-08T09:00:00""}," &
+            """chave_vinculo"":"""",""gera_email"":false,""gera_aviso"":false,""usuario_logado"":""lanc14""}"
+
+        Assert.Equal("true", api.Postar("Atendimento/ManterPendencia", pedido(0, "Segunda 14")))
+        Assert.Equal("Segunda 14", api.Executar("SELECT Desc_pen FROM Pendencia WHERE QuemR_Pen = 'mant14' AND Num_pen = 2"))
+        Assert.Equal("false", api.Postar("Atendimento/ManterPendencia", pedido(2, "Outra 14")))
+        Assert.Equal(2L, CLng(api.Executar("SELECT COUNT(*) FROM Pendencia WHERE QuemR_Pen = 'mant14'")))
+    End Sub
 End Class
