@@ -107,4 +107,32 @@ Public Class AtendimentoTests
         Assert.Equal("false", api.Postar("Atendimento/ManterPendencia", pedido(2, "Outra 14")))
         Assert.Equal(2L, CLng(api.Executar("SELECT COUNT(*) FROM Pendencia WHERE QuemR_Pen = 'mant14'")))
     End Sub
+
+    ''' <summary>GravarAtendimento opens a ticket for a person in a category with a workflow: the ticket is written with its workflow link and the workflow's step gives its responsible a pendency; the answer carries the ticket's number. A category with no workflow is refused.</summary>
+    <Fact>
+    Public Sub GravaAtendimentoComWorkflow()
+        api.Executar("INSERT INTO Pessoas (Cod_pes, Nome_pes) VALUES (14000, 'Cliente 14000')")
+        api.Executar("INSERT INTO Usuarios (Login_usr, Nome_usr, RepresentaGrupo_usr, RepresentaDepartamento_usr) VALUES ('wf14', 'Passo 14000', 0, 0)")
+        api.Executar("INSERT INTO CategoriasDeComentario (Codigo_cger, Desc_cger, NumVcwf_CGer) VALUES ('AT14000', 'Assistencia 14000', 14000), ('AT14001', 'Sem fluxo 14001', NULL)")
+        api.Executar("INSERT INTO VinculoCategoriaWorkFlow (Num_vcwf, Tipo_vcwf) VALUES (14000, 0)")
+        api.Executar("INSERT INTO CanalComunicacao (Num_Ccm, Descr_Ccm, UsrCad_Ccm, DataCad_Ccm, AtInat_Ccm) VALUES (14000, 'Telefone 14000', 'wf14', '2026-01-01', 0)")
+        api.Executar("INSERT INTO WorkFlow (NumVcwf_Wkf, NumWorkflow_wkf, DataCad_wkf, UsrCad_wkf, Prazo_wkf) VALUES (14000, 1, '2026-01-01', 'wf14', 5)")
+        api.Executar("INSERT INTO PassoWorkflow (NumVcwf_pwf, NumWorkflow_pwf, NumPasso_pwf, UsrResp_pwf, Obs_pwf, ComEmail_pwf, TempoTermino_pwf, UsrCad_pwf, DataCad_pwf, Decisao_pwf, VisivelUAUweb_pwf, MultiplaResposta_pwf) " &
+            "VALUES (14000, 1, 1, 'wf14', 'Vistoriar', 0, 2, 'wf14', '2026-01-01', 0, 0, 0)")
+        api.Executar("INSERT INTO PassoWorkFlowSeq (NumPasso_pwfs, NumWorkflow_pwfs, NumVcwf_pwfs, Num_pwfs, NumSeq_pwfs, Caminho_pwfs) VALUES (1, 1, 14000, 1, NULL, 0)")
+        Dim pedido = Function(categoria As String) "{""atendimento"":{""codcateg_atd"":""" & categoria & """,""descr_atd"":""Porta empenada 14000"",""usrrespon_atd"":""wf14"",""usrcad_atd"":""wf14""," &
+            """numccm_atd"":14000,""codpes_atd"":14000,""retoraten_atd"":0,""datacad_atd"":""2026-07-01T10:00:00""}}"
+
+        Dim texto = api.Postar("Atendimento/GravarAtendimento", pedido("AT14000"))
+        Dim num = api.Executar("SELECT Num_atd FROM Atendimento WHERE CodPes_atd = 14000 AND Descr_atd = 'Porta empenada 14000' AND CodCateg_atd = 'AT14000' AND Status_atd = 0")
+        Assert.NotNull(num)
+        Assert.Contains(CStr(num), texto)
+        Dim vinculo = api.Executar($"SELECT NumVtwf_atd FROM Atendimento WHERE Num_atd = {num}")
+        Assert.Equal("wf14", api.Executar($"SELECT QuemRPen_pwfp FROM PassoWorkflowPend WHERE NumVtwf_pwfp = {vinculo} AND NumPasso_pwfp = 1"))
+        Assert.Equal(1L, CLng(api.Executar("SELECT COUNT(*) FROM Pendencia WHERE QuemR_Pen = 'wf14' AND Desc_pen LIKE 'IDENTIFICADOR: PESSOAS 14000 Cliente 14000%Vistoriar' AND CodCateg_pen = 'AT14000'")))
+
+        Dim resposta = api.Cliente.PostAsync("api/v1/Atendimento/GravarAtendimento", New StringContent(pedido("AT14001"), Text.Encoding.UTF8, "application/json")).Result
+        Assert.Equal(HttpStatusCode.BadRequest, resposta.StatusCode)
+        Assert.Contains("não possui workflow", resposta.Content.ReadAsStringAsync().Result)
+    End Sub
 End Class
