@@ -135,4 +135,25 @@ Public Class AtendimentoTests
         Assert.Equal(HttpStatusCode.BadRequest, resposta.StatusCode)
         Assert.Contains("não possui workflow", resposta.Content.ReadAsStringAsync().Result)
     End Sub
+
+    ''' <summary>GerenciaManutencaoPendencia resolves a pendency: its status and resolution time change and the note given becomes its conclusion note; a responsible with no right to alter pendencies is refused and the pendency stays open.</summary>
+    <Fact>
+    Public Sub ResolvePendencia()
+        api.Executar("INSERT INTO Usuarios (Login_usr, Nome_usr, RepresentaGrupo_usr, RepresentaDepartamento_usr) VALUES ('gm14', 'Resolve 14', 0, 0), ('gm14b', 'Sem direito 14', 0, 0)")
+        api.Executar("INSERT INTO UsrProg (User_up, Prog_up, Atrib_up) VALUES ('gm14', 'GEPENDEN', 126)")
+        api.Executar("INSERT INTO Pendencia (QuemR_Pen, QdoL_pen, Num_pen, Desc_pen, QuemL_pen, DtPrev_pen, Status_pen, ComEmail_pen, NumDoc_pen, Empresa_pen) " &
+            "VALUES ('gm14', '2026-08-03 08:00:00', 1, 'Trocar vidro 14', 'lanc14', '2026-08-07', 0, 0, '', 1), ('gm14b', '2026-08-03 08:00:00', 1, 'Trocar porta 14', 'lanc14', '2026-08-07', 0, 0, '', 1)")
+        Dim pedido = Function(usuario As String) "{""pend_info"":{""quemr_pen"":""" & usuario & """,""qdol_pen"":""2026-08-03T08:00:00"",""num_pen"":1,""desc_pen"":""Trocar vidro 14"",""queml_pen"":""lanc14""," &
+            """qdor_pen"":""2026-08-05T16:00:00"",""dtprev_pen"":""2026-08-07T00:00:00"",""status_pen"":1,""comemail_pen"":0,""numdoc_pen"":"""",""empresa_pen"":1,""dtaviso_pen"":""2026-08-03T00:00:00"",""hraviso_pen"":""1900-01-01T08:00:00""}," &
+            """pendobs_info"":{""num_pdo"":1,""quemrpen_pdo"":""" & usuario & """,""qdolpen_pdo"":""2026-08-03T08:00:00"",""numpen_pdo"":1,""usrcad_pdo"":""" & usuario & """,""obs_pdo"":""Vidro trocado"",""datacad_pdo"":""2026-08-05T16:00:00"",""visiveluauweb_pdo"":0,""tipo_pdo"":0}," &
+            """pendpasso_info"":{""quemrpen_ppwpr"":""" & usuario & """,""qdolpen_ppwpr"":""2026-08-03T08:00:00"",""numpen_ppwpr"":1}}"
+
+        Assert.Equal("true", api.Postar("Atendimento/GerenciaManutencaoPendencia", pedido("gm14")))
+        Assert.Equal(1L, CLng(api.Executar("SELECT COUNT(*) FROM Pendencia WHERE QuemR_Pen = 'gm14' AND Status_pen = 1 AND QdoR_pen = '2026-08-05 16:00:00'")))
+        Assert.Equal("Vidro trocado", api.Executar("SELECT Obs_pdo FROM PendenciaObs WHERE QuemRPen_pdo = 'gm14' AND NumPen_pdo = 1 AND Tipo_pdo = 2"))
+
+        Dim resposta = api.Cliente.PostAsync("api/v1/Atendimento/GerenciaManutencaoPendencia", New StringContent(pedido("gm14b"), Text.Encoding.UTF8, "application/json")).Result
+        Assert.NotEqual(HttpStatusCode.OK, resposta.StatusCode)
+        Assert.Equal(0L, CLng(api.Executar("SELECT COUNT(*) FROM Pendencia WHERE QuemR_Pen = 'gm14b' AND Status_pen <> 0")))
+    End Sub
 End Class
