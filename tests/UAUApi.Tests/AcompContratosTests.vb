@@ -30,4 +30,25 @@ Public Class AcompContratosTests
         Assert.Equal(5.0, CDbl(api.Executar("SELECT Qtde_aec FROM AcompExecContrato WHERE Empresa_aec = 1100 AND Contrato_aec = 7 AND Cod_aec = 1")))
         Assert.Equal(1, CInt(api.Executar("SELECT UltimoNum_Nc FROM NumControl WHERE Chave_Nc = '1100-ACOMPCONTRATO-7'")))
     End Sub
+
+    ''' <summary>GravarAcompanhamentoContrato saves a contract item's follow-up (answering its result); ExcluirAcompanhamento then deletes it and keeps the contract's other follow-up.</summary>
+    <Fact>
+    Public Sub GravaEExcluiAcompanhamentoDoContrato()
+        api.Permitir("OBACCONT")
+        api.Executar("INSERT INTO Empresas (Codigo_emp, Desc_emp) VALUES (14000, 'Empresa 14000')")
+        api.Executar("INSERT INTO Obras (Empresa_obr, Cod_obr, Descr_obr) VALUES (14000, 'AC14', 'Torre 14000')")
+        api.Executar("INSERT INTO Contratos (Empresa_cont, Cod_cont, Obra_cont, DtInicio_cont, DtFim_cont, Situacao_cont, Status_cont) VALUES (14000, 14000, 'AC14', '2024-01-01', '2099-12-31', 0, 1)")
+        api.Executar("INSERT INTO ItensContrato (Empresa_itens, Contrato_itens, Item_itens, Serv_itens, Qtde_itens, Preco_itens) VALUES (14000, 14000, 1, 'S14', 100, 50)")
+        Dim acomp = Function(qtde As Integer, inicio As String) "{""QtdeAcomp_aec"":" & qtde & ",""TipoTotalizacao_aec"":1,""Empresa_aec"":14000,""Contrato_aec"":14000,""Item_aec"":1,""Serv_aec"":""S14""," &
+            """Sequencia_aec"":"""",""CodItem_aec"":"""",""Porc_aec"":" & qtde & ",""DtInicio_aec"":""" & inicio & """,""DtFim_aec"":""" & inicio & """,""Status_aec"":0}"
+        For Each caso In {(4, "2024-03-01"), (6, "2024-03-08")}
+            api.Postar("AcompContratos/GravarAcompanhamentoContrato", "{""acomp_exec_contrato"":" & acomp(caso.Item1, caso.Item2) & "," &
+                """casadec_cont"":{""Qtde"":2,""Preco"":2,""Total"":2},""casadec_geral"":{""Qtde"":2,""Preco"":2,""Total"":2},""obra"":""AC14"",""empresa_ativa"":14000}")
+        Next
+        Assert.Equal("1 4|2 6", String.Join("|", Enumerable.Range(1, 2).Select(Function(c) $"{c} {CDbl(api.Executar($"SELECT Qtde_aec FROM AcompExecContrato WHERE Empresa_aec = 14000 AND Contrato_aec = 14000 AND Cod_aec = {c}"))}")))
+
+        Dim resposta = JObject.Parse(api.Postar("AcompContratos/ExcluirAcompanhamento", "{""acomp"":" & acomp(4, "2024-03-01").Replace("{", "{""Cod_aec"":1,""Qtde_aec"":4,") & ",""codigo_empresa"":14000,""codigo_obra"":""AC14"",""mes_pl"":""2024-03-01""}"))
+        Assert.True(resposta.Value(Of Boolean)("AcompValido"), resposta.ToString())
+        Assert.Equal("2", CStr(api.Executar("SELECT CAST(Cod_aec AS VARCHAR(5)) FROM AcompExecContrato WHERE Empresa_aec = 14000 AND Contrato_aec = 14000")))
+    End Sub
 End Class
