@@ -51,4 +51,20 @@ Public Class AcompContratosTests
         Assert.True(resposta.Value(Of Boolean)("AcompValido"), resposta.ToString())
         Assert.Equal("2", CStr(api.Executar("SELECT CAST(Cod_aec AS VARCHAR(5)) FROM AcompExecContrato WHERE Empresa_aec = 14000 AND Contrato_aec = 14000")))
     End Sub
+
+    ''' <summary>ExportarDadosPK takes a follow-up made away from the system: within the item's balance it is written under the contract's next number (answer 0); past the balance the answer is 3, for an item the contract lacks 4, for a contract not approved 1, and none of these is written.</summary>
+    <Fact>
+    Public Sub ExportaAcompanhamentoDoColetor()
+        api.Executar("INSERT INTO Empresas (Codigo_emp, Desc_emp) VALUES (14001, 'Empresa 14001')")
+        api.Executar("INSERT INTO Contratos (Empresa_cont, Cod_cont, Obra_cont, DtInicio_cont, DtFim_cont, Situacao_cont, Status_cont) VALUES (14001, 14001, 'AC14', '2024-01-01', '2099-12-31', 0, 1), (14001, 14002, 'AC14', '2024-01-01', '2099-12-31', 0, 2)")
+        api.Executar("INSERT INTO ItensContrato (Empresa_itens, Contrato_itens, Item_itens, Serv_itens, Qtde_itens, Preco_itens) VALUES (14001, 14001, 1, 'S14', 100, 50), (14001, 14002, 1, 'S14', 100, 50)")
+        Dim acomp = Function(contrato As Integer, item As Integer, qtde As Integer) "{""empresa_aec"":14001,""contrato_aec"":" & contrato & ",""cod_aec"":0,""item_aec"":" & item & ",""serv_aec"":""S14"",""cod_item_aec"":"""",""sequencia_aec"":""""," &
+            """inicio_aec"":""2024-04-01T00:00:00"",""fim_aec"":""2024-04-05T00:00:00"",""qtde_aec"":" & qtde & ",""porc_aec"":" & qtde & ",""status_aec"":0,""cod_med_aec"":0,""criacao_aec"":""2024-04-05T00:00:00"",""etapa_aec"":"""",""obs_aec"":""Coletor 14"",""usuario_aec"":""col14""}"
+
+        Assert.Equal("0", api.Postar("AcompContratos/ExportarDadosPK", acomp(14001, 1, 30)))
+        Assert.Equal("3", api.Postar("AcompContratos/ExportarDadosPK", acomp(14001, 1, 80)))
+        Assert.Equal("4", api.Postar("AcompContratos/ExportarDadosPK", acomp(14001, 2, 10)))
+        Assert.Equal("1", api.Postar("AcompContratos/ExportarDadosPK", acomp(14002, 1, 10)))
+        Assert.Equal("1 30 Coletor 14", CStr(api.Executar("SELECT CAST(Cod_aec AS VARCHAR(5)) + ' ' + CAST(CAST(Qtde_aec AS INT) AS VARCHAR(9)) + ' ' + Obs_aec FROM AcompExecContrato WHERE Empresa_aec = 14001")))
+    End Sub
 End Class
