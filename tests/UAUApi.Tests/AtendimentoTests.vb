@@ -156,4 +156,32 @@ Public Class AtendimentoTests
         Assert.NotEqual(HttpStatusCode.OK, resposta.StatusCode)
         Assert.Equal(0L, CLng(api.Executar("SELECT COUNT(*) FROM Pendencia WHERE QuemR_Pen = 'gm14b' AND Status_pen <> 0")))
     End Sub
+
+    ''' <summary>GerarAtendimentoPorChatOnlineCliente turns a chat into a ticket for the person with the CPF given: with a one-step workflow the ticket and its pendency are closed at once and the chat is the pendency's conclusion note; an unknown category is answered as an error and writes nothing.</summary>
+    <Fact>
+    Public Sub AtendimentoPorChat()
+        api.Executar("INSERT INTO Pessoas (Cod_pes, Nome_pes, Cpf_pes, Status_pes) VALUES (14002, 'Cliente Chat 14002', '14002140091', 0)")
+        api.Executar("INSERT INTO Usuarios (Login_usr, Nome_usr, RepresentaGrupo_usr, RepresentaDepartamento_usr) VALUES ('chat14', 'Atendente 14', 0, 0)")
+        api.Executar("INSERT INTO CategoriasDeComentario (Codigo_cger, Desc_cger, NumVcwf_CGer) VALUES ('AT14002', 'Chat 14002', 14002)")
+        api.Executar("INSERT INTO VinculoCategoriaWorkFlow (Num_vcwf, Tipo_vcwf) VALUES (14002, 0)")
+        api.Executar("INSERT INTO CanalComunicacao (Num_Ccm, Descr_Ccm, UsrCad_Ccm, DataCad_Ccm, AtInat_Ccm) VALUES (14002, 'Chat 14002', 'chat14', '2026-01-01', 0)")
+        api.Executar("INSERT INTO WorkFlow (NumVcwf_Wkf, NumWorkflow_wkf, DataCad_wkf, UsrCad_wkf, Prazo_wkf) VALUES (14002, 1, '2026-01-01', 'chat14', 1)")
+        api.Executar("INSERT INTO PassoWorkflow (NumVcwf_pwf, NumWorkflow_pwf, NumPasso_pwf, UsrResp_pwf, Obs_pwf, ComEmail_pwf, TempoTermino_pwf, UsrCad_pwf, DataCad_pwf, Decisao_pwf, VisivelUAUweb_pwf, MultiplaResposta_pwf) " &
+            "VALUES (14002, 1, 1, 'chat14', 'Responder', 0, 1, 'chat14', '2026-01-01', 0, 0, 0)")
+        api.Executar("INSERT INTO PassoWorkFlowSeq (NumPasso_pwfs, NumWorkflow_pwfs, NumVcwf_pwfs, Num_pwfs, NumSeq_pwfs, Caminho_pwfs) VALUES (1, 1, 14002, 1, NULL, 0)")
+        Dim pedido = Function(categoria As String) "{""dados_atendimento"":{""CPF"":""140.021.400-91"",""NomeCliente"":""Cliente Chat 14002"",""CodCategoria"":""" & categoria & """," &
+            """DescAtendimento"":""Duvida do boleto 14002"",""DescChat"":""Boleto reenviado"",""UsrAtendente"":""chat14"",""CanalComunicacao"":""14002"",""Email"":"""",""CodAtd"":""0""}}"
+
+        Dim resposta = JObject.Parse(api.Postar("Atendimento/GerarAtendimentoPorChatOnlineCliente", pedido("AT14002")))
+        Assert.True(resposta.Value(Of Boolean)("_Sucesso"), resposta.ToString())
+        Dim num = api.Executar("SELECT Num_atd FROM Atendimento WHERE CodPes_atd = 14002 AND Descr_atd = 'Duvida do boleto 14002' AND Status_atd = 1 AND DataFim_atd IS NOT NULL AND NumCcm_atd = 14002")
+        Assert.NotNull(num)
+        Assert.Equal("1 Boleto reenviado", CStr(api.Executar("SELECT CAST(p.Status_pen AS VARCHAR(3)) + ' ' + CAST(o.Obs_pdo AS VARCHAR(100)) FROM Pendencia p " &
+            "INNER JOIN PendenciaObs o ON o.QuemRPen_pdo = p.QuemR_Pen AND o.QdoLPen_pdo = p.QdoL_pen AND o.NumPen_pdo = p.Num_pen WHERE p.QuemR_Pen = 'chat14' AND o.Tipo_pdo = 2")))
+
+        resposta = JObject.Parse(api.Postar("Atendimento/GerarAtendimentoPorChatOnlineCliente", pedido("AT14099")))
+        Assert.False(resposta.Value(Of Boolean)("_Sucesso"))
+        Assert.Contains("Categoria (AT14099) não existe!", resposta.ToString())
+        Assert.Equal(1L, CLng(api.Executar("SELECT COUNT(*) FROM Atendimento WHERE CodPes_atd = 14002")))
+    End Sub
 End Class
