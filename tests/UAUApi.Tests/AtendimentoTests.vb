@@ -184,4 +184,16 @@ Public Class AtendimentoTests
         Assert.Contains("Categoria (AT14099) não existe!", resposta.ToString())
         Assert.Equal(1L, CLng(api.Executar("SELECT COUNT(*) FROM Atendimento WHERE CodPes_atd = 14002")))
     End Sub
+
+    ''' <summary>EnviarEmailInternoAlteracaoObsPendencia leaves an internal mail telling of a note's change, with the ticket, the old and the new text.</summary>
+    <Fact>
+    Public Sub AvisaAlteracaoDaObservacao()
+        api.Postar("Atendimento/EnviarEmailInternoAlteracaoObsPendencia", "{""pendobs_info"":{""num_pdo"":2,""quemrpen_pdo"":""obs14"",""qdolpen_pdo"":""2026-09-01T08:00:00"",""numpen_pdo"":14003," &
+            """usrcad_pdo"":""obs14"",""obs_pdo"":""Texto novo 14003""},""oldobserv_pend"":""Texto antigo 14003"",""num_atend"":""14003""}")
+        Dim mensagem = CStr(api.Executar("SELECT CAST(Msg_mail AS VARCHAR(2000)) FROM Mail WHERE To_mail = 'obs14' AND From_mail = 'obs14'"))
+        Assert.Contains("Atendimento: 14003", mensagem)
+        Assert.Contains("Pendência: 14003", mensagem)
+        Assert.Contains("Valor antigo: Texto antigo 14003", mensagem)
+        Assert.Contains("Novo valor: Texto novo 14003", mensagem)
+    End Sub
 End Class
