@@ -1,4 +1,5 @@
 Imports System.Net
+Imports Newtonsoft.Json
 Imports Newtonsoft.Json.Linq
 
 <Collection("Api")>
@@ -108,7 +109,7 @@ Public Class AtendimentoTests
         Assert.Equal(2L, CLng(api.Executar("SELECT COUNT(*) FROM Pendencia WHERE QuemR_Pen = 'mant14'")))
     End Sub
 
-    ''' <summary>GravarAtendimento opens a ticket for a person in a category with a workflow: the ticket is written with its workflow link and the workflow's step gives its responsible a pendency; the answer carries the ticket's number. A category with no workflow is refused.</summary>
+    ''' <summary>GravarAtendimento opens a ticket for a person in a category with a workflow: the ticket is written with its workflow link and the workflow's step gives its responsible a pendency; the answer carries the ticket's number. A category with no workflow is refused. The ticket, its client, the link's pendencies and the category's workflow, number and expected end are then read back.</summary>
     <Fact>
     Public Sub GravaAtendimentoComWorkflow()
         api.Executar("INSERT INTO Pessoas (Cod_pes, Nome_pes) VALUES (14000, 'Cliente 14000')")
@@ -130,6 +131,18 @@ Public Class AtendimentoTests
         Dim vinculo = api.Executar($"SELECT NumVtwf_atd FROM Atendimento WHERE Num_atd = {num}")
         Assert.Equal("wf14", api.Executar($"SELECT QuemRPen_pwfp FROM PassoWorkflowPend WHERE NumVtwf_pwfp = {vinculo} AND NumPasso_pwfp = 1"))
         Assert.Equal(1L, CLng(api.Executar("SELECT COUNT(*) FROM Pendencia WHERE QuemR_Pen = 'wf14' AND Desc_pen LIKE 'IDENTIFICADOR: PESSOAS 14000 Cliente 14000%Vistoriar' AND CodCateg_pen = 'AT14000'")))
+        Dim linha = Function(rota As String, corpo As String) JArray.Parse(api.Postar("Atendimento/" & rota, corpo))(0)("MyTable")(1)
+        Dim passo = linha("ConsultarPendenciasPorNumeroVinculo", $"{{""numero_vinculo"":{vinculo}}}")
+        Assert.Equal("wf14 1 0", $"{passo("QuemR_Pen")} {passo("NumPasso_pwfp")} {passo("Status_pen")}")
+        For Each rota In {"ConsultarAtendimento", "ConsultarAtendimentoDetalhadoPorChave"}
+            Dim atendimento = linha(rota, $"{{""codigo_atendimento"":{num}}}")
+            Assert.Equal("Porta empenada 14000 Assistencia 14000", $"{atendimento("Descr_atd")} {atendimento("Desc_cger")}")
+        Next
+        Assert.Equal("Cliente 14000", CStr(linha("ConsultarClienteAtendimento", $"{{""codigo_atendimento"":{num}}}")("Nome_pes")))
+        Assert.Equal("14000", api.Postar("Atendimento/ConsultarNumeroVinculoCategoriaDeComentarioComWorkFlow", "{""codigo_categoria"":""AT14000""}"))
+        Assert.Equal("1", api.Postar("Atendimento/ConsultarNumeroWorkFlowVinculado", "{""numerovinculo_workflow"":14000}"))
+        Assert.Equal(CDate(api.Executar($"SELECT DataPrevista_atd FROM Atendimento WHERE Num_atd = {num}")).Date,
+                     JsonConvert.DeserializeObject(Of Date)(api.Postar("Atendimento/ConsultarDataPrevistaDeTerminoAtendimento", "{""numerovinculo_workflow"":14000,""numero_workflow"":1}")).Date)
 
         Dim resposta = api.Cliente.PostAsync("api/v1/Atendimento/GravarAtendimento", New StringContent(pedido("AT14001"), Text.Encoding.UTF8, "application/json")).Result
         Assert.Equal(HttpStatusCode.BadRequest, resposta.StatusCode)
