@@ -209,4 +209,17 @@ Public Class AtendimentoTests
         Assert.Contains("Valor antigo: Texto antigo 14003", mensagem)
         Assert.Contains("Novo valor: Texto novo 14003", mensagem)
     End Sub
+
+    ''' <summary>The API login's open pendencies: ConsultarPendenciasUsuarioDestino lists all of them, ConsultarPendenciasUsuarioLogadoPorData those expected within the period; resolved ones are left out.</summary>
+    <Fact>
+    Public Sub PendenciasDoUsuarioDaApi()
+        api.Executar("INSERT INTO Pendencia (QuemR_Pen, QdoL_pen, Num_pen, Desc_pen, QuemL_pen, DtPrev_pen, Status_pen, ComEmail_pen, NumDoc_pen, Empresa_pen) VALUES " &
+            "('', '2026-10-14 08:00:00', 1, 'Marco 14010', 'lanc14', '2031-03-10', 0, 0, '', 1), ('', '2026-10-14 08:00:00', 2, 'Abril 14011', 'lanc14', '2031-04-10', 0, 0, '', 1), " &
+            "('', '2026-10-14 08:00:00', 3, 'Resolvida 14012', 'lanc14', '2031-03-12', 1, 0, '', 1)")
+        Dim minhas = Function(rota As String, corpo As String) String.Join("|", JArray.Parse(api.Postar("Atendimento/" & rota, corpo))(0)("Pendencia").Skip(1).
+            Select(Function(l) CStr(l("Desc_pen"))).Where(Function(d) d.EndsWith(" 14010") OrElse d.EndsWith(" 14011") OrElse d.EndsWith(" 14012")).OrderBy(Function(d) d))
+
+        Assert.Equal("Abril 14011|Marco 14010", minhas("ConsultarPendenciasUsuarioDestino", "{}"))
+        Assert.Equal("Marco 14010", minhas("ConsultarPendenciasUsuarioLogadoPorData", "{""data_ini"":""2031-03-01T00:00:00"",""data_fim"":""2031-03-31T00:00:00""}"))
+    End Sub
 End Class
