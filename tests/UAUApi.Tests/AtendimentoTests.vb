@@ -25,7 +25,7 @@ Public Class AtendimentoTests
         Next
     End Sub
 
-    ''' <summary>A pendency's notes: GravaObsPend writes them, BuscarNumPedObserv answers the next number, AlterarObservPend changes one's text, GravaUltimaObsConcluida marks the latest open one as the conclusion, ExcluirObservPend deletes one.</summary>
+    ''' <summary>A pendency's notes: GravaObsPend writes them, BuscarNumPedObserv answers the next number, AlterarObservPend changes one's text, GravaUltimaObsConcluida marks the latest open one as the conclusion (which ConsultaPendObsConclusao answers), ExcluirObservPend deletes one.</summary>
     <Fact>
     Public Sub ObservacoesDaPendencia()
         Dim chave = """quemrpen_pdo"":""resp14"",""qdolpen_pdo"":""2026-03-02T08:00:00"",""numpen_pdo"":14000"
@@ -39,6 +39,8 @@ Public Class AtendimentoTests
         api.Postar("Atendimento/AlterarObservPend", nota(1, "Primeira revista", "2026-03-02T10:00:00"))
         api.Postar("Atendimento/GravaUltimaObsConcluida", "{""pend_info"":{""quemr_pen"":""resp14"",""qdol_pen"":""2026-03-02T08:00:00"",""num_pen"":14000}}")
         Assert.Equal("1 Primeira revista 0|2 Segunda 2", obs())
+        Dim conclusao = JObject.Parse(api.Postar("Atendimento/ConsultaPendObsConclusao", "{""quemr_pen"":""resp14"",""qdol_pen"":""2026-03-02T08:00:00"",""num_pen"":14000}"))
+        Assert.Equal("2 Segunda", $"{conclusao("num_pdo")} {conclusao("obs_pdo")}")
         api.Postar("Atendimento/ExcluirObservPend", nota(1, "", "2026-03-02T10:00:00"))
         Assert.Equal("2 Segunda 2", obs())
     End Sub
@@ -94,7 +96,7 @@ Public Class AtendimentoTests
         Assert.Equal(0L, CLng(api.Executar("SELECT COUNT(*) FROM Pendencia WHERE QuemR_Pen = 'ninguem14'")))
     End Sub
 
-    ''' <summary>ManterPendencia writes a new pendency (number 0) under the next number of its responsible and launch time, and answers false, writing nothing, for one that has a number.</summary>
+    ''' <summary>ManterPendencia writes a new pendency (number 0) under the next number of its responsible and launch time (ConsultarPendencia reads it back), and answers false, writing nothing, for one that has a number.</summary>
     <Fact>
     Public Sub MantemPendenciaNova()
         api.Executar("INSERT INTO Pendencia (QuemR_Pen, QdoL_pen, Num_pen, Desc_pen, QuemL_pen, DtPrev_pen, Status_pen, ComEmail_pen, NumDoc_pen, Empresa_pen) " &
@@ -105,6 +107,8 @@ Public Class AtendimentoTests
 
         Assert.Equal("true", api.Postar("Atendimento/ManterPendencia", pedido(0, "Segunda 14")))
         Assert.Equal("Segunda 14", api.Executar("SELECT Desc_pen FROM Pendencia WHERE QuemR_Pen = 'mant14' AND Num_pen = 2"))
+        Dim lida = JObject.Parse(api.Postar("Atendimento/ConsultarPendencia", "{""numero"":2,""data_lancamento"":""2026-06-01T08:00:00"",""responsavel_resolucao"":""mant14""}"))
+        Assert.Equal("Segunda 14 lanc14 0", $"{lida("desc_pen")} {lida("queml_pen")} {lida("numvtwf_pen")}")
         Assert.Equal("false", api.Postar("Atendimento/ManterPendencia", pedido(2, "Outra 14")))
         Assert.Equal(2L, CLng(api.Executar("SELECT COUNT(*) FROM Pendencia WHERE QuemR_Pen = 'mant14'")))
     End Sub
