@@ -226,4 +226,23 @@ Public Class AtendimentoTests
         Assert.Equal("Abril 14011|Marco 14010", minhas("ConsultarPendenciasUsuarioDestino", "{}"))
         Assert.Equal("Marco 14010", minhas("ConsultarPendenciasUsuarioLogadoPorData", "{""data_ini"":""2031-03-01T00:00:00"",""data_fim"":""2031-03-31T00:00:00""}"))
     End Sub
+
+    ''' <summary>A client's works: ConsultarEmpreendimentosCliente lists the works where they bought and where they own a unit; ConsultarUnidadesDoEmpreendimentoCliente lists their units in one work, the bought one with its sale's number.</summary>
+    <Fact>
+    Public Sub EmpreendimentosEUnidadesDoCliente()
+        api.Executar("INSERT INTO Pessoas (Cod_pes, Nome_pes) VALUES (14004, 'Comprador 14004')")
+        api.Executar("INSERT INTO Empresas (Codigo_emp, Desc_emp) VALUES (14004, 'Incorporadora 14004')")
+        api.Executar("INSERT INTO Obras (Empresa_obr, Cod_obr, Descr_obr) VALUES (14004, 'E14A', 'Residencial A'), (14004, 'E14B', 'Residencial B')")
+        api.Executar("INSERT INTO PrdSrv (NumProd_psc, Descricao_psc) VALUES (14004, 'Apartamento 14004'), (14005, 'Casa 14005')")
+        api.Executar("INSERT INTO UnidadePer (Empresa_unid, Prod_unid, NumPer_unid, Obra_unid, Vendido_unid, Identificador_unid) VALUES (14004, 14004, 1, 'E14A', 1, 'AP-101'), (14004, 14005, 1, 'E14B', 0, 'CS-01')")
+        api.Executar("INSERT INTO ItensVenda (Empresa_itv, Obra_Itv, NumVend_Itv, Produto_Itv, CodPerson_Itv) VALUES (14004, 'E14A', 14004, 14004, 1)")
+        api.Executar("INSERT INTO VendaClientes (Empresa_cven, Obra_CVen, Num_CVen, Cliente_CVen, Tipo_cven) VALUES (14004, 'E14A', 14004, 14004, 0)")
+        api.Executar("INSERT INTO UnidadeProprietario (Empresa_unp, Prod_unp, NumPer_unp, CodPes_unp) VALUES (14004, 14005, 1, 14004)")
+        Dim linhas = Function(rota As String, corpo As String, campos As String()) String.Join("|", JArray.Parse(api.Postar("Atendimento/" & rota, corpo))(0)("MyTable").Skip(1).
+            Select(Function(l) String.Join(" ", campos.Select(Function(c) CStr(l(c))))).OrderBy(Function(t) t))
+
+        Assert.Equal("14004|E14A Residencial A|14004|E14B Residencial B", linhas("ConsultarEmpreendimentosCliente", "{""cod_pessoa"":14004}", {"EmpObra", "Descr_obr"}))
+        Assert.Equal("AP-101 14004", linhas("ConsultarUnidadesDoEmpreendimentoCliente", "{""cod_pessoa"":14004,""empresa"":14004,""obra"":""E14A""}", {"Identificador_unid", "Num_CVen"}))
+        Assert.Equal("CS-01 null", linhas("ConsultarUnidadesDoEmpreendimentoCliente", "{""cod_pessoa"":14004,""empresa"":14004,""obra"":""E14B""}", {"Identificador_unid", "Num_CVen"}))
+    End Sub
 End Class
