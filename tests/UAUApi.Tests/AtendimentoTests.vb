@@ -246,11 +246,11 @@ Public Class AtendimentoTests
         Assert.Equal("CS-01 null", linhas("ConsultarUnidadesDoEmpreendimentoCliente", "{""cod_pessoa"":14004,""empresa"":14004,""obra"":""E14B""}", {"Identificador_unid", "Num_CVen"}))
     End Sub
 
-    ''' <summary>By category: ConsultarAtendimentoPorPessoaComentario lists the tickets of the categories given opened within the period, with the person's name; ConsultarCategoriaAtendimentoWeb lists the web's categories registered for a type of ticket.</summary>
+    ''' <summary>By category: ConsultarAtendimentoPorPessoaComentario lists the tickets of the categories given opened within the period, with the person's name; ConsultarCategoriaAtendimentoWeb lists the web's categories registered for a type of ticket; ConsultarCategDeComentAtivas lists the active categories.</summary>
     <Fact>
     Public Sub ConsultasPorCategoria()
         api.Executar("INSERT INTO Pessoas (Cod_pes, Nome_pes) VALUES (14010, 'Cliente 14010')")
-        api.Executar("INSERT INTO CategoriasDeComentario (Codigo_cger, Desc_cger) VALUES ('AT14010', 'Vazamento 14010'), ('AT14011', 'Pintura 14011'), ('AT14012', 'Outra 14012')")
+        api.Executar("INSERT INTO CategoriasDeComentario (Codigo_cger, Desc_cger, AtInat_cger) VALUES ('AT14010', 'Vazamento 14010', 0), ('AT14011', 'Pintura 14011', 0), ('AT14012', 'Outra 14012', 1)")
         api.Executar("INSERT INTO Atendimento (Num_atd, CodCateg_atd, Descr_atd, Status_atd, CodPes_atd, DataCad_atd) VALUES " &
             "(14010, 'AT14010', 'Banheiro', 0, 14010, '2026-02-10 09:00:00'), (14011, 'AT14010', 'Cozinha', 0, 14010, '2026-03-20 09:00:00'), " &
             "(14012, 'AT14011', 'Sala', 0, 14010, '2026-02-15 09:00:00'), (14013, 'AT14012', 'Quarto', 0, 14010, '2026-02-16 09:00:00')")
@@ -264,5 +264,22 @@ Public Class AtendimentoTests
         texto = api.Postar("Atendimento/ConsultarCategoriaAtendimentoWeb", "{""tipo_atend"":""3""}")
         Assert.Equal("AT14010 Vazamento 14010", String.Join("|", JArray.Parse(texto)(0)("MyTable").Skip(1).
             Where(Function(l) CStr(l("Codigo_cger")).StartsWith("AT1401")).Select(Function(l) $"{l("Codigo_cger")} {l("Desc_cger")}")))
+
+        texto = api.Postar("Atendimento/ConsultarCategDeComentAtivas", "{}")
+        Assert.Equal("AT14010|AT14011", String.Join("|", JArray.Parse(texto)(0)("MyTable").Skip(1).Select(Function(l) CStr(l("Codigo_cger"))).Where(Function(c) c.StartsWith("AT1401"))))
+    End Sub
+
+    ''' <summary>ConsultarRespostaPassoWorkflow answers the answers of one type that a pendency's workflow step offers, with the category each one opens.</summary>
+    <Fact>
+    Public Sub RespostasDoPassoDaPendencia()
+        api.Executar("INSERT INTO CategoriasDeComentario (Codigo_cger, Desc_cger) VALUES ('AT14020', 'Retrabalho 14020')")
+        api.Executar("INSERT INTO Pendencia (QuemR_Pen, QdoL_pen, Num_pen, Desc_pen, QuemL_pen, DtPrev_pen, Status_pen, ComEmail_pen, NumDoc_pen, Empresa_pen) " &
+            "VALUES ('rsp14', '2026-11-02 08:00:00', 1, 'Aprovar servico 14020', 'lanc14', '2026-11-06', 0, 0, '', 1)")
+        api.Executar("INSERT INTO PassoWorkflowPend (NumVtwf_pwfp, NumPasso_pwfp, UsrResp_pwfp, QuemRPen_pwfp, QdoLPen_pwfp, NumPen_pwfp) VALUES (14020, 1, 'rsp14', 'rsp14', '2026-11-02 08:00:00', 1)")
+        api.Executar("INSERT INTO PassoWorkflowPendRespostas (NumResp_pwpr, NumVtwf_pwpr, NumPasso_pwpr, TipoResp_pwpr, DescrResp_pwpr, CadCateg_pwpr, CategVinculada_pwpr) VALUES " &
+            "(1, 14020, 1, 1, 'Reprovar', 'AT14020', 1), (2, 14020, 1, 1, 'Aprovar', NULL, 0), (3, 14020, 1, 2, 'Comentar', NULL, 0)")
+
+        Dim texto = api.Postar("Atendimento/ConsultarRespostaPassoWorkflow", "{""quemr_pen"":""rsp14"",""qdol_pen"":""2026-11-02T08:00:00"",""num_pen"":1,""tipo_resp"":1}")
+        Assert.Equal("2 Aprovar null|1 Reprovar Retrabalho 14020", String.Join("|", JArray.Parse(texto)(0)("MyTable").Skip(1).Select(Function(l) $"{l("NumResp_pwpr")} {l("DescrResp_pwpr")} {l("Desc_cger")}")))
     End Sub
 End Class
