@@ -52,7 +52,7 @@ Public Class AcompContratosTests
         Assert.Equal("2", CStr(api.Executar("SELECT CAST(Cod_aec AS VARCHAR(5)) FROM AcompExecContrato WHERE Empresa_aec = 14000 AND Contrato_aec = 14000")))
     End Sub
 
-    ''' <summary>ExportarDadosPK takes a follow-up made away from the system: within the item's balance it is written under the contract's next number (answer 0); past the balance the answer is 3, for an item the contract lacks 4, for a contract not approved 1, and none of these is written.</summary>
+    ''' <summary>ExportarDadosPK takes a follow-up made away from the system: within the item's balance it is written under the contract's next number (answer 0); past the balance the answer is 3, for an item the contract lacks 4, for a contract not approved 1, and none of these is written. The item's quantity and the quantity followed up are then read back.</summary>
     <Fact>
     Public Sub ExportaAcompanhamentoDoColetor()
         api.Executar("INSERT INTO Empresas (Codigo_emp, Desc_emp) VALUES (14001, 'Empresa 14001')")
@@ -66,5 +66,12 @@ Public Class AcompContratosTests
         Assert.Equal("4", api.Postar("AcompContratos/ExportarDadosPK", acomp(14001, 2, 10)))
         Assert.Equal("1", api.Postar("AcompContratos/ExportarDadosPK", acomp(14002, 1, 10)))
         Assert.Equal("1 30 Coletor 14", CStr(api.Executar("SELECT CAST(Cod_aec AS VARCHAR(5)) + ' ' + CAST(CAST(Qtde_aec AS INT) AS VARCHAR(9)) + ' ' + Obs_aec FROM AcompExecContrato WHERE Empresa_aec = 14001")))
+        For Each caso In {"30.0 RetornarQtdeAcItem {""codigo_emp"":14001,""cod_cont"":14001,""num_item"":1}",
+                          "30.0 RetornarQtdeAcompanhadaDoItem {""empresa"":14001,""numero_contrato"":14001,""servico"":""S14"",""cod_item"":"""",""sequencia"":"""",""item_cont"":1,""qtdecasa_dec"":2}",
+                          "30.0 ObterQtdeAcompanhadaDoItem {""empresa"":14001,""numero_contrato"":14001,""servico"":""S14"",""sequencia"":"""",""tipoitem_acomp"":0,""qtdecasa_dec"":2}",
+                          "100.0 ObterQtdeDoItemDoContrato {""empresa"":14001,""numero_contrato"":14001,""servico"":""S14"",""item_cont"":1}"}
+            Dim partes = caso.Split({" "c}, 3)
+            Assert.Equal(partes(0), api.Postar("AcompContratos/" & partes(1), partes(2)))
+        Next
     End Sub
 End Class
