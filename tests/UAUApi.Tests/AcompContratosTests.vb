@@ -31,7 +31,7 @@ Public Class AcompContratosTests
         Assert.Equal(1, CInt(api.Executar("SELECT UltimoNum_Nc FROM NumControl WHERE Chave_Nc = '1100-ACOMPCONTRATO-7'")))
     End Sub
 
-    ''' <summary>GravarAcompanhamentoContrato saves a contract item's follow-up (answering its result); ExcluirAcompanhamento then deletes it and keeps the contract's other follow-up.</summary>
+    ''' <summary>GravarAcompanhamentoContrato saves a contract item's follow-up (answering its result); ExcluirAcompanhamento then deletes it and keeps the contract's other follow-up, which the contract and follow-up reads then show.</summary>
     <Fact>
     Public Sub GravaEExcluiAcompanhamentoDoContrato()
         api.Permitir("OBACCONT")
@@ -50,6 +50,21 @@ Public Class AcompContratosTests
         Dim resposta = JObject.Parse(api.Postar("AcompContratos/ExcluirAcompanhamento", "{""acomp"":" & acomp(4, "2024-03-01").Replace("{", "{""Cod_aec"":1,""Qtde_aec"":4,") & ",""codigo_empresa"":14000,""codigo_obra"":""AC14"",""mes_pl"":""2024-03-01""}"))
         Assert.True(resposta.Value(Of Boolean)("AcompValido"), resposta.ToString())
         Assert.Equal("2", CStr(api.Executar("SELECT CAST(Cod_aec AS VARCHAR(5)) FROM AcompExecContrato WHERE Empresa_aec = 14000 AND Contrato_aec = 14000")))
+        Dim tabela = Function(rota As String, corpo As String, indice As Integer) CType(JArray.Parse(api.Postar("AcompContratos/" & rota, corpo))(indice).First, JProperty).Value.Skip(1)
+        For Each rota In {"BuscarContratos {""empresa_cont"":14000,""obra_cont"":""AC14""}", "ConsultarContratosPorEmpresaObras {""empresa"":14000,""codigo_obras"":""'AC14'""}"}
+            Assert.Equal("14000 AC14", String.Join("|", tabela(rota.Split(" "c)(0), rota.Split({" "c}, 2)(1), 0).Select(Function(l) $"{l("Cod_cont")} {l("Obra_cont")}")))
+        Next
+        Assert.Equal("14000", String.Join("|", JObject.Parse(api.Postar("AcompContratos/ConsultarContratosAprovadosPorChave", "{""empresaObra"":""14000|AC14,""}"))("Table1").Select(Function(l) CStr(l("Cod_cont")))))
+        Dim impresso = tabela("ConsultarAcompanhamentosParaImpressao", "{""empresa"":14000,""codigo_contrato"":14000,""codigo_acompanhamento"":2}", 0).Single()
+        Assert.Equal("2 6 AC14 - Torre 14000", $"{impresso("Cod_aec")} {CDbl(impresso("Qtde_aec"))} {impresso("Descr_obr")}")
+        Dim abertos = tabela("ConsultarAcompanhamentoDeExecucaoDeContrato", "{""empresa"":14000,""cod_contratos"":""14000"",""status"":""0"",""data_inicio"":"""",""data_fim"":"""",""status_fvs"":0}", 0).Single()
+        Assert.Equal("2 300", $"{abertos("Cod_aec")} {CDbl(abertos("ValorTotal"))}")
+        Dim dados = tabela("ConsultarDadosDoAcompanhamentoDeExecucaoDeContrato", "{""cod_acomp"":2,""empresa"":14000,""cod_contrato"":14000,""item"":1,""sequencia"":"""",""qtdecasa_dec"":2}", 0).Single()
+        Assert.Equal("100 6", $"{CDbl(dados("Qtde"))} {CDbl(dados("Qtde_AcMed"))}")
+        Assert.Equal("2", String.Join("|", tabela("ConsultarAcompExecContratoProntoParaMedicao", "{""empresa"":14000,""cod_contratos"":""14000"",""data_inicio"":""2024-01-01"",""data_fim"":""2024-12-31"",""status_fvs"":0}", 0).Select(Function(l) CStr(l("Cod_aec")))))
+        Dim coletor = "{""codigo_emp"":14000,""cod_obr"":""AC14"",""cod_cont"":14000,""trazer_ac"":true,""usr_login"":""""}"
+        Assert.Equal("1 S14 100", String.Join("|", tabela("ImportarDadosAC", coletor, 3).Select(Function(l) $"{l("Item_itens")} {l("Serv_itens")} {CDbl(l("Qtde_itens"))}")))
+        Assert.Equal("2 6", String.Join("|", tabela("ImportarDadosAC", coletor, 4).Select(Function(l) $"{l("Cod_aec")} {CDbl(l("Qtde_aec"))}")))
     End Sub
 
     ''' <summary>ExportarDadosPK takes a follow-up made away from the system: within the item's balance it is written under the contract's next number (answer 0); past the balance the answer is 3, for an item the contract lacks 4, for a contract not approved 1, and none of these is written. The item's quantity and the quantity followed up are then read back.</summary>
