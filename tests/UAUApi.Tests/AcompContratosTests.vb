@@ -89,4 +89,17 @@ Public Class AcompContratosTests
             Assert.Equal(partes(0), api.Postar("AcompContratos/" & partes(1), partes(2)))
         Next
     End Sub
+
+    ''' <summary>A contract's measurements: RetornarMaiorMedicaoAbertaPorContrato answers the highest open one, VerificarSeUltimaMedicaoContrato how many are marked last; VerificarUnicidadeCSFPorAcompContrato tells whether the chosen follow-ups' services carry at most one fiscal service code.</summary>
+    <Fact>
+    Public Sub MedicoesDoContrato()
+        api.Executar("INSERT INTO Medicoes (Empresa_med, Contrato_med, Cod_med, Status_med, Ultima_med) VALUES (14002, 14003, 1, 1, 0), (14002, 14003, 2, 0, 1), (14002, 14003, 3, 0, 0), (14002, 14004, 9, 0, 0)")
+        api.Executar("INSERT INTO Composicoes (Cod_comp, Descr_comp, NumCsf_comp) VALUES ('S14A', 'Alvenaria 14', 1401), ('S14B', 'Reboco 14', 1402), ('S14C', 'Limpeza 14', NULL)")
+        api.Executar("INSERT INTO AcompExecContrato (Empresa_aec, Contrato_aec, Cod_aec, Item_aec, Serv_aec, Qtde_aec, Status_aec) VALUES (14002, 14003, 1, 1, 'S14A', 1, 0), (14002, 14003, 2, 2, 'S14B', 1, 0), (14002, 14003, 3, 3, 'S14C', 1, 0)")
+
+        Assert.Equal("3", api.Postar("AcompContratos/RetornarMaiorMedicaoAbertaPorContrato", "{""cod_empresa"":14002,""cod_contrato"":14003}"))
+        Assert.Equal("1", api.Postar("AcompContratos/VerificarSeUltimaMedicaoContrato", "{""empresa"":14002,""contrato"":14003}"))
+        Assert.Equal("true", api.Postar("AcompContratos/VerificarUnicidadeCSFPorAcompContrato", "{""cod_empresa"":14002,""cod_contrato"":14003,""cod_acomp"":[""1"",""3""]}"))
+        Assert.Equal("false", api.Postar("AcompContratos/VerificarUnicidadeCSFPorAcompContrato", "{""cod_empresa"":14002,""cod_contrato"":14003,""cod_acomp"":[""1"",""2""]}"))
+    End Sub
 End Class
