@@ -102,4 +102,19 @@ Public Class AcompContratosTests
         Assert.Equal("true", api.Postar("AcompContratos/VerificarUnicidadeCSFPorAcompContrato", "{""cod_empresa"":14002,""cod_contrato"":14003,""cod_acomp"":[""1"",""3""]}"))
         Assert.Equal("false", api.Postar("AcompContratos/VerificarUnicidadeCSFPorAcompContrato", "{""cod_empresa"":14002,""cod_contrato"":14003,""cod_acomp"":[""1"",""2""]}"))
     End Sub
+
+    ''' <summary>A work's months: PeriodoObra answers the months of the work's span that are still open, PeriodoObraPorTipo all of them or only the closed ones; ObterCasasDecimaisDoContrato answers the contract's own decimal places.</summary>
+    <Fact>
+    Public Sub MesesDaObraECasasDoContrato()
+        api.Executar("INSERT INTO Obras (Empresa_obr, Cod_obr, Descr_obr, Dtini_obr, Dtfim_obr) VALUES (14003, 'P14', 'Predio 14003', '2025-11-10', '2026-02-20')")
+        api.Executar("INSERT INTO Volta (Empresa_vo, Obra_vo, Mes_vo, Quem_vo, Data_vo, Status_vo) VALUES (14003, 'P14', '2025-12-01', 'fech14', '2026-01-05', 1)")
+        api.Executar("INSERT INTO Contratos (Empresa_cont, Cod_cont, Obra_cont, Situacao_cont, Status_cont, CasaDecQtde_Cont, CasaDecPreco_Cont) VALUES (14003, 14005, 'P14', 0, 1, 3, 4)")
+        Dim meses = Function(rota As String, corpo As String) String.Join("|", JArray.Parse(api.Postar("AcompContratos/" & rota, corpo))(0)("Meses").Skip(1).Select(Function(l) CStr(l("Mes"))))
+
+        Assert.Equal("11/2025|01/2026|02/2026", meses("PeriodoObra", "{""empresa"":14003,""obra"":""P14""}"))
+        Assert.Equal("11/2025|12/2025|01/2026|02/2026", meses("PeriodoObraPorTipo", "{""empresa"":14003,""obra"":""P14"",""tipobusca_meses"":0}"))
+        Assert.Equal("12/2025", meses("PeriodoObraPorTipo", "{""empresa"":14003,""obra"":""P14"",""tipobusca_meses"":2}"))
+        Dim casas = JObject.Parse(api.Postar("AcompContratos/ObterCasasDecimaisDoContrato", "{""tpconfcasas_decimais"":1,""empresa"":14003,""cod_contrato"":14005}"))
+        Assert.Equal("3 4", $"{casas("Qtde")} {casas("Preco")}")
+    End Sub
 End Class
