@@ -117,4 +117,16 @@ Public Class AcompContratosTests
         Dim casas = JObject.Parse(api.Postar("AcompContratos/ObterCasasDecimaisDoContrato", "{""tpconfcasas_decimais"":1,""empresa"":14003,""cod_contrato"":14005}"))
         Assert.Equal("3 4", $"{casas("Qtde")} {casas("Preco")}")
     End Sub
+
+    ''' <summary>A contract item's structure line: ObterQtdeDaEstruturaDoContrato answers its quantity, RetornarQtdeAcEstrutura the quantity followed up on it alone, while RetornarQtdeAcItem sums the whole item's follow-ups.</summary>
+    <Fact>
+    Public Sub EstruturaDoItemDoContrato()
+        api.Executar("INSERT INTO EstruturaContrato (Empresa_est, Contrato_est, Item_est, Sequencia_est, Serv_est, Tipo_est, CodItem_est, Qtde_est) VALUES (14004, 14006, 1, '001', 'S14E', 0, 'E1', 40), (14004, 14006, 1, '002', 'S14E', 0, 'E2', 25)")
+        api.Executar("INSERT INTO AcompExecContrato (Empresa_aec, Contrato_aec, Cod_aec, Item_aec, Serv_aec, CodItem_aec, Sequencia_aec, Qtde_aec, Status_aec) VALUES " &
+            "(14004, 14006, 1, 1, 'S14E', 'E1', '001', 5, 0), (14004, 14006, 2, 1, 'S14E', 'E1', '001', 7, 0), (14004, 14006, 3, 1, 'S14E', 'E2', '002', 3, 0)")
+
+        Assert.Equal("40.0", api.Postar("AcompContratos/ObterQtdeDaEstruturaDoContrato", "{""empresa"":14004,""numero_contrato"":14006,""servico"":""S14E"",""cod_item"":""E1"",""sequencia"":""001"",""item_cont"":1}"))
+        Assert.Equal("12.0", api.Postar("AcompContratos/RetornarQtdeAcEstrutura", "{""codigo_emp"":14004,""cod_cont"":14006,""num_item"":1,""cod_est"":""E1"",""seq_est"":""001""}"))
+        Assert.Equal("15.0", api.Postar("AcompContratos/RetornarQtdeAcItem", "{""codigo_emp"":14004,""cod_cont"":14006,""num_item"":1}"))
+    End Sub
 End Class
