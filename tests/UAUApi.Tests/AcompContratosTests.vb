@@ -129,4 +129,20 @@ Public Class AcompContratosTests
         Assert.Equal("12.0", api.Postar("AcompContratos/RetornarQtdeAcEstrutura", "{""codigo_emp"":14004,""cod_cont"":14006,""num_item"":1,""cod_est"":""E1"",""seq_est"":""001""}"))
         Assert.Equal("15.0", api.Postar("AcompContratos/RetornarQtdeAcItem", "{""codigo_emp"":14004,""cod_cont"":14006,""num_item"":1}"))
     End Sub
+
+    ''' <summary>ContratoValidoParaAlteracaoDeItensOuAcompanhamentos lets follow-ups be entered on an approved contract within its term, and refuses a date past its end or a contract not approved, telling why.</summary>
+    <Fact>
+    Public Sub ContratoValidoParaAcompanhar()
+        api.Executar("INSERT INTO Contratos (Empresa_cont, Cod_cont, Obra_cont, DtInicio_cont, DtFim_cont, Situacao_cont, Status_cont) VALUES (14005, 14007, 'V14', '2026-01-01', '2026-06-30', 0, 1), (14005, 14008, 'V14', '2026-01-01', '2026-06-30', 0, 2)")
+        Dim validade = Function(contrato As Integer, termino As String) JObject.Parse(api.Postar("AcompContratos/ContratoValidoParaAlteracaoDeItensOuAcompanhamentos",
+            "{""tp_alteracao"":2,""tp_acao"":0,""valida_aprovacao"":true,""valida_situacao"":true,""valida_datas"":true,""data_ini"":""2026-02-01"",""data_termino"":""" & termino & """,""empresa"":14005,""cod_contrato"":" & contrato & "}"))
+
+        Assert.True(validade(14007, "2026-03-01").Value(Of Boolean)("ContratoValido"))
+        Dim fora = validade(14007, "2026-08-01")
+        Assert.False(fora.Value(Of Boolean)("ContratoValido"))
+        Assert.Contains("fora da vigência do contrato 14007", fora.Value(Of String)("MensValidacao"))
+        Dim naoAprovado = validade(14008, "2026-03-01")
+        Assert.False(naoAprovado.Value(Of Boolean)("ContratoValido"))
+        Assert.Contains("o contrato 14008 não está aprovado", naoAprovado.Value(Of String)("MensValidacao"))
+    End Sub
 End Class
