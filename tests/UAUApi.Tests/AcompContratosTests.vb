@@ -145,4 +145,22 @@ Public Class AcompContratosTests
         Assert.False(naoAprovado.Value(Of Boolean)("ContratoValido"))
         Assert.Contains("o contrato 14008 não está aprovado", naoAprovado.Value(Of String)("MensValidacao"))
     End Sub
+
+    ''' <summary>A user's open service follow-ups: ConsultarEmpresaObrasAcompanhamentoExecucao lists the works the user reaches that have open follow-ups, ExportarServicosPorEmpresaObraUsuario the open follow-ups of one of them with the contract's supplier and value.</summary>
+    <Fact>
+    Public Sub ServicosAbertosDoUsuario()
+        api.Executar("INSERT INTO Empresas (Codigo_emp, Desc_emp) VALUES (14006, 'Empresa 14006')")
+        api.Executar("INSERT INTO Obras (Empresa_obr, Cod_obr, Descr_obr) VALUES (14006, 'W14', 'Obra com acesso'), (14006, 'W14B', 'Obra sem acesso')")
+        api.Executar("INSERT INTO ObrUsr (Usr_uo, Emp_uo, Obr_uo) VALUES ('ac14usr', 14006, 'W14')")
+        api.Executar("INSERT INTO Pessoas (Cod_pes, Nome_pes) VALUES (14006, 'Empreiteira 14006')")
+        api.Executar("INSERT INTO Contratos (Empresa_cont, Cod_cont, Obra_cont, Situacao_cont, Status_cont, CodPes_cont, Objeto_cont) VALUES (14006, 14009, 'W14', 0, 1, 14006, 'Pintura'), (14006, 14010, 'W14B', 0, 1, 14006, 'Piso')")
+        api.Executar("INSERT INTO ItensContrato (Empresa_itens, Contrato_itens, Item_itens, Serv_itens, Qtde_itens, Preco_itens, TipoServMat_Itens) VALUES (14006, 14009, 1, 'S14P', 100, 20, 0), (14006, 14010, 1, 'S14Q', 100, 20, 0)")
+        api.Executar("INSERT INTO AcompExecContrato (Empresa_aec, Contrato_aec, Cod_aec, Item_aec, Serv_aec, CodItem_aec, Sequencia_aec, Qtde_aec, Porc_aec, Status_aec) VALUES " &
+            "(14006, 14009, 1, 1, 'S14P', '', '0', 5, 5, 0), (14006, 14009, 2, 1, 'S14P', '', '0', 3, 3, 1), (14006, 14010, 1, 1, 'S14Q', '', '0', 4, 4, 0)")
+
+        Dim obras = JArray.Parse(api.Postar("AcompContratos/ConsultarEmpresaObrasAcompanhamentoExecucao", "{""usuario"":""ac14usr""}"))
+        Assert.Equal("14006 W14 Obra com acesso", String.Join("|", obras.Select(Function(l) $"{l("Empresa_aec")} {l("Cod_obr")} {l("Descr_obr")}")))
+        Dim servicos = JArray.Parse(api.Postar("AcompContratos/ExportarServicosPorEmpresaObraUsuario", "{""codigo_empresa"":14006,""codigo_obra"":""W14"",""usuario"":""ac14usr""}"))
+        Assert.Equal("14009 1 S14P Empreiteira 14006 100", String.Join("|", servicos.Select(Function(l) $"{l("Contrato_aec")} {l("Cod_aec")} {l("Serv_aec")} {l("Nome_pes")} {CDbl(l("ValorTotal"))}")))
+    End Sub
 End Class
