@@ -103,7 +103,7 @@ Public Class AcompContratosTests
         Assert.Equal("false", api.Postar("AcompContratos/VerificarUnicidadeCSFPorAcompContrato", "{""cod_empresa"":14002,""cod_contrato"":14003,""cod_acomp"":[""1"",""2""]}"))
     End Sub
 
-    ''' <summary>A work's months: PeriodoObra answers the months of the work's span that are still open, PeriodoObraPorTipo all of them or only the closed ones; ObterCasasDecimaisDoContrato answers the contract's own decimal places.</summary>
+    ''' <summary>A work's months: PeriodoObra answers the months of the work's span that are still open, PeriodoObraPorTipo all of them or only the closed ones; ConsultarObraPorChave and ConsultarObraParametroPorEmpresaObra read the work and its proposal parameters; ObterCasasDecimaisDoContrato answers the contract's own decimal places.</summary>
     <Fact>
     Public Sub MesesDaObraECasasDoContrato()
         api.Executar("INSERT INTO Obras (Empresa_obr, Cod_obr, Descr_obr, Dtini_obr, Dtfim_obr) VALUES (14003, 'P14', 'Predio 14003', '2025-11-10', '2026-02-20')")
@@ -114,6 +114,10 @@ Public Class AcompContratosTests
         Assert.Equal("11/2025|01/2026|02/2026", meses("PeriodoObra", "{""empresa"":14003,""obra"":""P14""}"))
         Assert.Equal("11/2025|12/2025|01/2026|02/2026", meses("PeriodoObraPorTipo", "{""empresa"":14003,""obra"":""P14"",""tipobusca_meses"":0}"))
         Assert.Equal("12/2025", meses("PeriodoObraPorTipo", "{""empresa"":14003,""obra"":""P14"",""tipobusca_meses"":2}"))
+        api.Executar("INSERT INTO ObraParametroProposta (Empresa_opp, Obra_opp, Dias_opp, PorcRec_opp) VALUES (14003, 'P14', 30, 2.5), (14003, 'P14', 60, 5)")
+        Assert.Equal("Predio 14003", CStr(JArray.Parse(api.Postar("AcompContratos/ConsultarObraPorChave", "{""obra"":""P14"",""empresa"":14003}"))(0)("Obras")(1)("Descr_obr")))
+        Assert.Equal("30 2.5|60 5", String.Join("|", JArray.Parse(api.Postar("AcompContratos/ConsultarObraParametroPorEmpresaObra", "{""empresa"":14003,""obra"":""P14""}"))(0)("ObraParametroProposta").Skip(1).
+            Select(Function(l) $"{l("Dias_opp")} {CDbl(l("PorcRec_opp")).ToString(Globalization.CultureInfo.InvariantCulture)}").OrderBy(Function(t) t)))
         Dim casas = JObject.Parse(api.Postar("AcompContratos/ObterCasasDecimaisDoContrato", "{""tpconfcasas_decimais"":1,""empresa"":14003,""cod_contrato"":14005}"))
         Assert.Equal("3 4", $"{casas("Qtde")} {casas("Preco")}")
     End Sub
