@@ -282,4 +282,28 @@ Public Class AtendimentoTests
         Dim texto = api.Postar("Atendimento/ConsultarRespostaPassoWorkflow", "{""quemr_pen"":""rsp14"",""qdol_pen"":""2026-11-02T08:00:00"",""num_pen"":1,""tipo_resp"":1}")
         Assert.Equal("2 Aprovar null|1 Reprovar Retrabalho 14020", String.Join("|", JArray.Parse(texto)(0)("MyTable").Skip(1).Select(Function(l) $"{l("NumResp_pwpr")} {l("DescrResp_pwpr")} {l("Desc_cger")}")))
     End Sub
+
+    ''' <summary>An automatic ticket for a configured action (number 14000 here): GravarAtendimentoAutomatico opens it for the sale's client with the configuration's category, text and responsible, records the comment on its pendency and, as configured here, leaves it open; RetornaUsrResponsavelAtendAuto answers the action's responsible, and nothing for an action with no configuration.</summary>
+    <Fact>
+    Public Sub AtendimentoAutomaticoDaVenda()
+        api.Executar("INSERT INTO Pessoas (Cod_pes, Nome_pes) VALUES (14030, 'Comprador 14030')")
+        api.Executar("INSERT INTO Vendas (Empresa_ven, Obra_Ven, Num_Ven, Cliente_Ven) VALUES (14007, 'AU14', 14000, 14030)")
+        api.Executar("INSERT INTO Usuarios (Login_usr, Nome_usr, RepresentaGrupo_usr, RepresentaDepartamento_usr) VALUES ('auto14', 'Automatico 14', 0, 0)")
+        api.Executar("INSERT INTO CategoriasDeComentario (Codigo_cger, Desc_cger, NumVcwf_CGer) VALUES ('AT14030', 'Boleto 14030', 14030)")
+        api.Executar("INSERT INTO VinculoCategoriaWorkFlow (Num_vcwf, Tipo_vcwf) VALUES (14030, 0)")
+        api.Executar("INSERT INTO WorkFlow (NumVcwf_Wkf, NumWorkflow_wkf, DataCad_wkf, UsrCad_wkf, Prazo_wkf) VALUES (14030, 1, '2026-01-01', 'auto14', 1)")
+        api.Executar("INSERT INTO PassoWorkflow (NumVcwf_pwf, NumWorkflow_pwf, NumPasso_pwf, UsrResp_pwf, Obs_pwf, ComEmail_pwf, TempoTermino_pwf, UsrCad_pwf, DataCad_pwf, Decisao_pwf, VisivelUAUweb_pwf, MultiplaResposta_pwf) " &
+            "VALUES (14030, 1, 1, 'auto14', 'Conferir', 0, 1, 'auto14', '2026-01-01', 0, 0, 0)")
+        api.Executar("INSERT INTO PassoWorkFlowSeq (NumPasso_pwfs, NumWorkflow_pwfs, NumVcwf_pwfs, Num_pwfs, NumSeq_pwfs, Caminho_pwfs) VALUES (1, 1, 14030, 1, NULL, 0)")
+        api.Executar("INSERT INTO ConfigAtendimentoAutomatico (NumAcao_caa, CodigoCger_caa, NumCcm_caa, GerarAtdEncerrado_caa, DescrAtd_caa, UsrResp_caa) VALUES (14000, 'AT14030', 14030, 0, 'Boleto enviado 14030', 'auto14')")
+
+        api.Postar("Atendimento/GravarAtendimentoAutomatico", "{""empresa"":""14007"",""obra"":""AU14"",""numero_venda"":""14000"",""acao_atendimento"":14000,""comentario"":""Segunda via 14030""}")
+        Dim num = api.Executar("SELECT Num_atd FROM Atendimento WHERE CodPes_atd = 14030 AND CodCateg_atd = 'AT14030' AND Descr_atd = 'Boleto enviado 14030' AND UsrRespon_atd = 'auto14' AND Empresa_atd = 14007 AND Obra_atd = 'AU14' AND Status_atd = 0")
+        Assert.NotNull(num)
+        Assert.Equal("0 Segunda via 14030", CStr(api.Executar("SELECT CAST(p.Status_pen AS VARCHAR(3)) + ' ' + CAST(o.Obs_pdo AS VARCHAR(100)) FROM Pendencia p " &
+            "INNER JOIN PendenciaObs o ON o.QuemRPen_pdo = p.QuemR_Pen AND o.QdoLPen_pdo = p.QdoL_pen AND o.NumPen_pdo = p.Num_pen WHERE p.QuemR_Pen = 'auto14' AND o.Tipo_pdo = 2")))
+
+        Assert.Equal("""auto14""", api.Postar("Atendimento/RetornaUsrResponsavelAtendAuto", "{""acao"":14000}"))
+        Assert.Equal("""""", api.Postar("Atendimento/RetornaUsrResponsavelAtendAuto", "{""acao"":14001}"))
+    End Sub
 End Class
