@@ -21579,3 +21579,37 @@ RETURNS TABLE AS RETURN (
     WHERE NumMsc_plc = @NumMsc AND Ano_plc = @Ano
     GROUP BY NumMsc_plc, Ano_plc, Conta_plc
 );
+-- The days of each holiday period that fall in each payroll month.
+CREATE TABLE [FeriasDias] (
+    [NumCapRH_FerDias] INT,
+    [DataAnoAq_FerDias] DATETIME,
+    [NumFer_FerDias] SMALLINT,
+    [DataFolha_FerDias] DATETIME,
+    [Quantidade_FerDias] NUMERIC(18,6),
+    PRIMARY KEY ([NumCapRH_FerDias], [DataAnoAq_FerDias], [NumFer_FerDias], [DataFolha_FerDias])
+);
+-- Each site's SEFIP month (file number, collection code, GPS identifier and the month's values).
+CREATE TABLE [Sefip] (
+    [Empresa_Sfp] SMALLINT,
+    [Obra_Sfp] VARCHAR(5),
+    [Mes_Sfp] DATETIME,
+    [UsrAlt_Sfp] VARCHAR(8),
+    [DataAlt_Sfp] DATETIME,
+    [DesoneracaoFuncPIS_Sfp] TINYINT,
+    [NumArquivo_Sfp] INT,
+    [CodRec_Sfp] INT,
+    [IdentificadorGPS_Sfp] VARCHAR(20),
+    [DataInicioCom_Sfp] DATETIME,
+    [DataFimComp_Sfp] DATETIME,
+    [ValCompensacao_Sfp] NUMERIC(18,2),
+    [ValSemFolha_Sfp] NUMERIC(18,2),
+    [ValTerceiros_Sfp] NUMERIC(18,2),
+    [ValProdRural_Sfp] NUMERIC(18,2),
+    [ValProdRuralTerc_Sfp] NUMERIC(18,2),
+    [ValRetTom_Sfp] NUMERIC(18,2),
+    [ValCoopTrab_Sfp] NUMERIC(18,2),
+    [ValRetTomSefip_Sfp] NUMERIC(18,2),
+    [ValExcedente_Sfp] NUMERIC(18,2),
+    [ValDesoneracao_Sfp] NUMERIC(18,2),
+    PRIMARY KEY ([Empresa_Sfp], [Obra_Sfp], [Mes_Sfp])
+);

@@ -21,4 +21,23 @@ Public Class FolhaTests
         Assert.Equal({"7999 Funcionário não encontrado para empresa e matrícula informada"}, recusas.Select(Function(r) $"{r("Matricula")} {String.Join(";", r("Motivo"))}"))
         Assert.Equal(0, CInt(api.Executar("SELECT COUNT(*) FROM MovFuncObra WHERE Empresa_MovFObra = 7008")))
     End Sub
+
+    ''' <summary>A month's labour allocation of an employee goes to the site asked, in the month's first day, for the days given.</summary>
+    <Fact>
+    Public Sub AlocacaoDeMaoDeObraGravaOsDiasNaObra()
+        api.Permitir("FLALOCACAOMAODEOBRA")
+        api.Executar("INSERT INTO Empresas (Codigo_emp, Desc_emp, CGC_emp) VALUES (12001, 'Folha Doze', '12001000100')")
+        api.Executar("INSERT INTO Obras (Empresa_obr, Cod_obr, Descr_obr) VALUES (12001, 'AL1', 'Sede'), (12001, 'AL2', 'Canteiro')")
+        api.Executar("INSERT INTO ObrUsr (Emp_uo, Obr_uo, Usr_uo) VALUES (12001, 'AL1', ''), (12001, 'AL2', '')")
+        api.Executar("INSERT INTO Pessoas (Cod_pes, Nome_pes) VALUES (12001, 'Operario Doze')")
+        api.Executar("INSERT INTO CapacitacaoRH (Num_CapRH, CodPes_CapRH, Empresa_CapRH, Obra_CapRH, MatFunc_CapRH, DtAdimissao_CapRH) VALUES (12001, 12001, 12001, 'AL1', '12001', '2020-01-01')")
+        api.Executar("INSERT INTO EmpRH (Empresa_erh, DataUltMes_erh) VALUES (12001, '2024-04-01')")
+        api.Executar("INSERT INTO LotacaoTributaria (Num_LotTrib, EmpObr_LotTrib, CodObr_LotTrib, DataInicio_LotTrib) VALUES (12001, 12001, 'AL2', '2020-01-01')")
+
+        Dim resposta = api.Postar("Folha/GravarAlocacaoMaoObra", "{""ListaAlocacao"":[{""CodEmpresaLotacao"":12001,""Matricula"":""12001""," &
+            """MesFolha"":""2024-05-17"",""CodEmpresaAlocacao"":12001,""CodObraAlocacao"":""AL2"",""QtdeAlocada"":10}]}")
+
+        Assert.Equal("", resposta)
+        Assert.Equal("AL2 2024-05-01 10", CStr(api.Executar("SELECT Obra_CapRhAloc + ' ' + CONVERT(VARCHAR(10), DataFolha_CapRhAloc, 120) + ' ' + CAST(CAST(Qtde_CapRhAloc AS INT) AS VARCHAR(5)) FROM CapRhAlocacao WHERE NumCapRh_CapRhAloc = 12001")))
+    End Sub
 End Class
