@@ -20,4 +20,17 @@ Public Class EventosTests
 
         Assert.Equal({"7000|OB700|12|Alteracao"}, eventos.Select(Function(e) $"{e("Empresa")}|{e("Obra")}|{e("Venda")}|{e("TipoEvento")}"))
     End Sub
+
+    ''' <summary>The keys the event log can be read by: the sales key, which brings the sales events back.</summary>
+    <Fact>
+    Public Sub ChavesDoLogDeEventosLevamAosEventos()
+        api.Executar("INSERT INTO Eventos (Chave_ev, Objeto_ev, Data_ev, Hora_ev, Evento_ev, Usuario_ev, Origem_ev) VALUES " &
+            "('Venda : 3-OB120-12002', 'Venda', '1971-12-02', '1900-01-01 08:00:00', 'Inclusao', 'U12002', 'UAU')")
+
+        Dim chaves = JArray.Parse(api.Postar("Eventos/ConsultarChavesLogDeEventos", "{}")).Select(Function(c) CStr(c("Chave"))).ToList()
+        Dim eventos = JArray.Parse(api.Postar("Eventos/ConsultarLogEventos", $"{{""Chave"":""{chaves.Single()}"",""DataInicial"":""1971-12-01"",""DataFinal"":""1971-12-31""}}"))
+
+        Assert.Equal({"venda"}, chaves)
+        Assert.Equal({"12002|OB120|3"}, eventos.Select(Function(e) $"{e("Empresa")}|{e("Obra")}|{e("Venda")}"))
+    End Sub
 End Class
