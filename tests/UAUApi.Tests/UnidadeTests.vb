@@ -17,4 +17,16 @@ Public Class UnidadeTests
         Dim linhas = JArray.Parse(api.Postar("Unidade/ConsultarUnidadePorInsumo", "{""codigo_insumo"":""I8030"",""colunacodigo_insumo"":true}"))(0)("Unidade").Skip(1)
         Assert.Equal({"I8030 U8030", "I8030 U8031"}, linhas.Select(Function(l) CStr(l("CodIns_UnIns")) & " " & CStr(l("Cod_Un"))).OrderBy(Function(u) u))
     End Sub
+
+    ''' <summary>All measure units come back, and those of one type alone when the type is asked.</summary>
+    <Fact>
+    Public Sub UnidadesTodasEPorTipo()
+        api.Executar("INSERT INTO Unidade (Cod_Un, Descricao_Un, TipoUnidade_Un) VALUES ('V1201', 'Metro 12', 121), ('V1202', 'Hora 12', 122), ('V1203', 'Metro cubico 12', 121)")
+
+        Dim todas = JArray.Parse(api.Postar("Unidade/ConsultarTodasUnidadesMedida", "{}"))(0)("Unidade").Skip(1)
+        Dim doTipo = JArray.Parse(api.Postar("Unidade/ConsultarUnidadesPorTipoUnidade", "{""tipo_unidade"":121}"))(0)("Unidade").Skip(1)
+
+        Assert.Equal({"V1201", "V1202", "V1203"}, todas.Select(Function(u) CStr(u("Cod_Un"))).Where(Function(u) u.StartsWith("V12")).OrderBy(Function(u) u))
+        Assert.Equal({"V1201 Metro 12", "V1203 Metro cubico 12"}, doTipo.Select(Function(u) CStr(u("Cod_Un")) & " " & CStr(u("Descricao_Un"))).Where(Function(u) u.StartsWith("V12")).OrderBy(Function(u) u))
+    End Sub
 End Class
