@@ -17,4 +17,16 @@ Public Class JustificativaPadraoTests
             Where(Function(j) CStr(j("Descricao_jp")).Contains("8060")).Select(Function(j) CStr(j("Descricao_jp")) & " / " & CStr(j("DescTipoJustificativa")))
         Assert.Equal({"Sobra 8060 A / 4 - Aplicação de material"}, meus)
     End Sub
+
+    ''' <summary>The standard justifications by status: the inactive ones for status 1, every one for status 2, each with its type's name.</summary>
+    <Fact>
+    Public Sub JustificativasPorStatus()
+        api.Executar("INSERT INTO JustificativasPadrao (Descricao_jp, AtivoInativo_jp, Tipo_jp) VALUES ('Motivo 12020 A', 0, 1), ('Motivo 12020 B', 1, 3)")
+
+        Dim porStatus = Function(status As Integer) JArray.Parse(api.Postar("JustificativaPadrao/RetornarJustificativasPadraoPorStatus", $"{{""status"":{status}}}")).
+            Where(Function(j) CStr(j("Descricao_jp")).Contains("12020")).Select(Function(j) CStr(j("Descricao_jp")) & " / " & CStr(j("DescTipoJustificativa"))).OrderBy(Function(j) j)
+
+        Assert.Equal({"Motivo 12020 B / 3 - Aprovação de controle físico/financeiro"}, porStatus(1))
+        Assert.Equal({"Motivo 12020 A / 1 - Reativação de itens do pedido", "Motivo 12020 B / 3 - Aprovação de controle físico/financeiro"}, porStatus(2))
+    End Sub
 End Class
