@@ -18,4 +18,40 @@ Public Class FiscalTests
 
         Assert.Equal({numero & " Servico 7000 ativo"}, codigos.Where(Function(c) CStr(c("Descricao")).StartsWith("Servico 7000")).Select(Function(c) $"{c("Codigo")} {c("Descricao")}"))
     End Sub
+
+    ''' <summary>An accounting entry pair (debit and credit of one sequence) sent as XML is written to the fiscal entries of the company, the import's log answering success.</summary>
+    <Fact>
+    Public Sub LancamentosContabeisImportadosSaoGravados()
+        api.Permitir("CLIMPDADOS")
+        api.Executar("INSERT INTO Empresas (Codigo_emp, Desc_emp) VALUES (12050, 'Contabil Doze')")
+        api.Executar("INSERT INTO Obras (Empresa_obr, Cod_obr, Descr_obr) VALUES (12050, 'LF1', 'Sede')")
+        api.Executar("INSERT INTO ObrUsr (Emp_uo, Obr_uo, Usr_uo) VALUES (12050, 'LF1', '')")
+        api.Executar("INSERT INTO MascaraGeralEmpresa (Empresa_mge, Ano_mge, NumMsc_mge) VALUES (12050, 2024, 12050)")
+        api.Executar("INSERT INTO PlanoContas (NumMsc_plc, Ano_plc, Conta_plc, ResCnt_plc, Desc_plc) VALUES (12050, 2024, '1.1.12050', '0', 'Caixa'), (12050, 2024, '2.1.12050', '0', 'Fornecedores')")
+        Dim lancamento = Function(conta As String, acao As String) $"<LancamentoFiscal><Empresa>12050</Empresa><Data>2024-05-15</Data><Valor>150.25</Valor><Conta>{conta}</Conta>" &
+            $"<Acao>{acao}</Acao><Historico>Compra 12050</Historico><Obra>LF1</Obra><NumSequencia>1</NumSequencia><TipoLancamento>0</TipoLancamento><ContaContraPartida/><Doc/><NumCheque/><CategoriaMovimentacaoFinanceira/><IDLanc_LF/><OBS_LF/></LancamentoFiscal>"
+        Dim xml = "<Lancamentos xmlns=""http://www.erp.example"">" & lancamento("1.1.12050", "D") & lancamento("2.1.12050", "C") & "</Lancamentos>"
+
+        Dim log = api.Postar("Fiscal/ImportarLancamentosContabeis", Newtonsoft.Json.JsonConvert.SerializeObject(New With {.dadoslacamentos_xml = xml}))
+
+        Dim campos = XDocument.Parse(CStr(JToken.Parse(log))).Root.Elements().ToDictionary(Function(e) e.Name.LocalName, Function(e) e.Value)
+        Assert.Equal("true Migração concluída com êxito. Total de registros migrados:  2", campos("sucesso") & " " & campos("mensagem"))
+        Dim gravado = Function(conta As String) CStr(api.Executar("SELECT Acao_lf + ' ' + CAST(CAST(Valor_lf AS DECIMAL(10,2)) AS VARCHAR(20)) + ' ' + Obra_lf + ' ' + Historico_lf FROM LancFiscal " &
+            $"WHERE Empresa_lf = 12050 AND Conta_lf = '{conta}'"))
+        Assert.Equal({"D 150.25 LF1 Compra 12050", "C 150.25 LF1 Compra 12050"}, {gravado("1.1.12050"), gravado("2.1.12050")})
+    End Sub
+
+    ''' <summary>Fiscal entries whose XML breaks the entries' schema (a value that is no number) are refused with the schema's reason, and nothing is written.</summary>
+    <Fact>
+    Public Sub LancamentosFiscaisForaDoEsquemaSaoRecusados()
+        Dim xml = "<Lancamentos xmlns=""http://www.erp.example""><LancamentoFiscal><Empresa>12051</Empresa><Data>2024-05-15</Data><Valor>cento</Valor><Conta>1.1</Conta></LancamentoFiscal></Lancamentos>"
+
+        Dim log = api.Postar("Fiscal/ImportarLancamentosFiscais", Newtonsoft.Json.JsonConvert.SerializeObject(New With {.dadoslacamentos_xml = xml}))
+
+        Dim campos = XDocument.Parse(CStr(JToken.Parse(log))).Root.Elements().ToDictionary(Function(e) e.Name.LocalName, Function(e) e.Value)
+        Assert.Equal("false", campos("sucesso"))
+        Assert.StartsWith("Linha 1, Posição 124, Mensagem", campos("mensagem"))
+        Assert.Contains("Valor", campos("mensagem"))
+        Assert.Equal(0, CInt(api.Executar("SELECT COUNT(*) FROM LancFiscal WHERE Empresa_lf = 12051")))
+    End Sub
 End Class
