@@ -54,4 +54,14 @@ Public Class FiscalTests
         Assert.Contains("Valor", campos("mensagem"))
         Assert.Equal(0, CInt(api.Executar("SELECT COUNT(*) FROM LancFiscal WHERE Empresa_lf = 12051")))
     End Sub
+
+    ''' <summary>The CAPs listed are the active ones, each with its code, description and type.</summary>
+    <Fact>
+    Public Sub CAPsSoOsAtivos()
+        api.Executar("INSERT INTO CAP (Codigo_cger, Desc_cger, TipoCap_Cger, AtInat_cger) VALUES ('CAP12060A', 'Material 12060', 1, 0), ('CAP12060B', 'Servico 12060', 2, 1)")
+
+        Dim caps = JArray.Parse(api.Postar("Fiscal/BuscarCAPs", "{}"))
+
+        Assert.Equal({"CAP12060A Material 12060 1"}, caps.Where(Function(c) CStr(c("Codigo")).StartsWith("CAP12060")).Select(Function(c) $"{c("Codigo")} {c("Descricao")} {c("Tipo")}"))
+    End Sub
 End Class
