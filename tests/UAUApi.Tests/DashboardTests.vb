@@ -18,4 +18,21 @@ Public Class DashboardTests
 
         Assert.Equal({"Painel Sete 7010 Modelo Sete"}, linhas.Select(Function(l) $"{l("Nome_dash")} {l("NumCons_dashmod")} {l("Descricao_dashmod")}"))
     End Sub
+
+    ''' <summary>
+    ''' Every dashboard, active or not, with its model; every model; and a dashboard's query run as it is sent,
+    ''' its rows answered.
+    ''' </summary>
+    <Fact>
+    Public Sub TodosOsDashboardsModelosEConsulta()
+        api.Executar("INSERT INTO DashboardModelo (Num_dashmod, NumCons_dashmod, IntExtCons_dashmod, Descricao_dashmod) VALUES (12080, 12090, 1, 'Modelo 12080'), (12081, 12091, 0, 'Modelo 12081')")
+        api.Executar("INSERT INTO Dashboard (Num_dash, NumDashMod_dash, Nome_dash, AtInat_dash) VALUES (12080, 12080, 'Painel 12080', 0), (12081, 12081, 'Painel 12081', 1)")
+        Dim tabela = Function(rota As String, json As String) CType(JArray.Parse(api.Postar("Dashboard/" & rota, json))(0), JObject).Properties().First().Value.Skip(1)
+
+        Assert.Equal({"Painel 12080 0 Modelo 12080", "Painel 12081 1 Modelo 12081"}, tabela("ConsultarTodosDashboards", "{}").
+            Where(Function(l) CInt(l("Num_dash")) \ 100 = 120).Select(Function(l) $"{l("Nome_dash")} {l("AtInat_dash")} {l("Descricao_dashmod")}").OrderBy(Function(l) l))
+        Assert.Equal({"12080 12090", "12081 12091"}, tabela("ConsultarTodosDashboardsModelos", "{}").
+            Where(Function(l) CInt(l("Num_dashmod")) \ 100 = 120).Select(Function(l) $"{l("Num_dashmod")} {l("NumCons_dashmod")}").OrderBy(Function(l) l))
+        Assert.Equal({"Painel 12081"}, tabela("ExecutarQueryDashboard", "{""query"":""SELECT Nome_dash FROM Dashboard WHERE Num_dash = 12081""}").Select(Function(l) CStr(l("Nome_dash"))))
+    End Sub
 End Class
