@@ -11,7 +11,7 @@ Public Class DocumentosDigitaisIntegracaoTests
     ''' <summary>The documents and the signatures sent in one DocuSign envelope, asked by the envelope's number, none of another envelope.</summary>
     <Fact>
     Public Sub DocumentosEAssinaturasDoEnvelope()
-        api.Executar("INSERT INTO Integracao (Nome_int, Descr_int, DataCad_int, Ativo_int) SELECT 'DocuSign', 'Assinatura 12100', '2024-01-01', 1 WHERE NOT EXISTS (SELECT 1 FROM Integracao WHERE Nome_int = 'DocuSign')")
+        api.Executar("INSERT INTO Integracao (Nome_int, Descr_int, DataCad_int, Ativo_int) SELECT 'DocuSign', 'Assinatura 12100', '2099-12-12', 1 WHERE NOT EXISTS (SELECT 1 FROM Integracao WHERE Nome_int = 'DocuSign')")
         Dim integracao = CInt(api.Executar("SELECT MIN(Num_int) FROM Integracao WHERE Nome_int = 'DocuSign'"))
         api.Executar($"INSERT INTO Envelopes (NumInt_env, NumExterno_env, Descricao_env, Status_env, UsrCad_env, DataCad_env) VALUES " &
             $"({integracao}, 'EXT12100', 'Contrato 12100', 0, 'U12100', '2024-03-01'), ({integracao}, 'EXT12101', 'Outro 12100', 0, 'U12100', '2024-03-01')")

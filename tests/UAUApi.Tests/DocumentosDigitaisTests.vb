@@ -18,4 +18,21 @@ Public Class DocumentosDigitaisTests
         Assert.Equal({"Contrato 7000 2", "Outra 7000 0"}, From descricao In {"Contrato 7000", "Outra 7000"}
                                                             Select $"{descricao} {api.Executar($"SELECT Status_env FROM Envelopes WHERE Descricao_env = '{descricao}'")}")
     End Sub
+
+    ''' <summary>DocuSign's notice of a completed envelope sets the envelope of that external number, and the signer it names (e-mail in any case), as completed; another signer stays as it was.</summary>
+    <Fact>
+    Public Sub AvisoDaDocuSignConcluiEnvelopeEAssinante()
+        api.Executar("INSERT INTO Integracao (Nome_int, Descr_int, DataCad_int, Ativo_int) SELECT 'DocuSign', 'Assinatura 12100', '2099-12-12', 1 WHERE NOT EXISTS (SELECT 1 FROM Integracao WHERE Nome_int = 'DocuSign')")
+        Dim integracao = CInt(api.Executar("SELECT MIN(Num_int) FROM Integracao WHERE Nome_int = 'DocuSign'"))
+        api.Executar($"INSERT INTO Envelopes (NumInt_env, NumExterno_env, Descricao_env, Status_env, UsrCad_env, DataCad_env) VALUES ({integracao}, 'ENV12110', 'Contrato 12110', 0, 'U12110', '2024-03-01')")
+        Dim envelope = CInt(api.Executar("SELECT Num_env FROM Envelopes WHERE NumExterno_env = 'ENV12110'"))
+        api.Executar($"INSERT INTO EnvelopesDocs (NumEnv_envd, Nome_envd, Extensao_envd, Ordem_envd) VALUES ({envelope}, 'Contrato', '*.pdf', 1)")
+        api.Executar($"INSERT INTO EnvelopesAssinaturas (NumEnvd_enva, Email_enva, Nome_enva, Status_enva, Ordem_enva) SELECT Num_envd, e.Email, e.Nome, 0, 1 FROM EnvelopesDocs, " &
+            "(SELECT 'ana12110@doze.example' AS Email, 'Ana' AS Nome UNION ALL SELECT 'beto12110@doze.example', 'Beto') e " & $"WHERE NumEnv_envd = {envelope}")
+
+        api.Postar("DocumentosDigitais/DocuSignEnvelopeStatus", "{""envelopeId"":""ENV12110"",""status"":""completed"",""recipients"":{""signers"":[{""email"":""ANA12110@doze.example"",""status"":""completed""}]}}")
+
+        Assert.Equal(2, CInt(api.Executar($"SELECT Status_env FROM Envelopes WHERE Num_env = {envelope}")))
+        Assert.Equal({"Ana 2", "Beto 0"}, From nome In {"Ana", "Beto"} Select $"{nome} {api.Executar($"SELECT Status_enva FROM EnvelopesAssinaturas WHERE Nome_enva = '{nome}' AND Email_enva LIKE '%12110%'")}")
+    End Sub
 End Class
