@@ -35,4 +35,20 @@ Public Class DashboardTests
             Where(Function(l) CInt(l("Num_dashmod")) \ 100 = 120).Select(Function(l) $"{l("Num_dashmod")} {l("NumCons_dashmod")}").OrderBy(Function(l) l))
         Assert.Equal({"Painel 12081"}, tabela("ExecutarQueryDashboard", "{""query"":""SELECT Nome_dash FROM Dashboard WHERE Num_dash = 12081""}").Select(Function(l) CStr(l("Nome_dash"))))
     End Sub
+
+    ''' <summary>A dashboard's data are its model's general query run, answered as the zlib-compressed JSON of the rows.</summary>
+    <Fact>
+    Public Sub DadosDoDashboardSaoAConsultaDoModelo()
+        api.Executar("INSERT INTO ConsultaGeral (IntExt_cgr, Num_cgr, Descr_cgr, ClausulaSql_cgr) VALUES (0, 12120, 'Paineis 12120', 'SELECT Nome_dash FROM Dashboard WHERE Num_dash BETWEEN 12120 AND 12121 ORDER BY Num_dash')")
+        api.Executar("INSERT INTO DashboardModelo (Num_dashmod, NumCons_dashmod, IntExtCons_dashmod, Descricao_dashmod) VALUES (12120, 12120, 0, 'Modelo 12120')")
+        api.Executar("INSERT INTO Dashboard (Num_dash, NumDashMod_dash, Nome_dash, AtInat_dash) VALUES (12120, 12120, 'Painel 12120', 0), (12121, 12120, 'Painel 12121', 0)")
+
+        Dim compactado = Convert.FromBase64String(CStr(JToken.Parse(api.Postar("Dashboard/CarregarDadosDashboard", "{""num_dash"":12120,""numdash_modelo"":12120}"))))
+        Dim json As String
+        Using leitor As New IO.StreamReader(New IO.Compression.DeflateStream(New IO.MemoryStream(compactado, 2, compactado.Length - 2), IO.Compression.CompressionMode.Decompress))
+            json = leitor.ReadToEnd()
+        End Using
+
+        Assert.Equal({"Painel 12120", "Painel 12121"}, JObject.Parse(json)("consultaGeral").Select(Function(l) CStr(l("Nome_dash"))))
+    End Sub
 End Class
