@@ -29,4 +29,19 @@ Public Class DocumentosDigitaisIntegracaoTests
         Assert.Equal({"Contrato 12100 Contrato *.pdf DocuSign"}, documentos.Select(Function(d) $"{d("Descricao")} {d("Nome_envd")} {d("Extensao_envd")} {d("DocumentoDigital")}"))
         Assert.Equal({"Contrato 12100 Ana Contrato ana@doze.example"}, assinaturas.Select(Function(a) $"{a("Descricao")} {a("Nome_enva")} {a("Email_enva")}"))
     End Sub
+
+    ''' <summary>A DocuSign envelope looked up by its external code is answered as lines of its data, its status with its name; an unknown code gets an empty list.</summary>
+    <Fact>
+    Public Sub EnvelopePeloCodigoExterno()
+        api.Executar("INSERT INTO Integracao (Nome_int, Descr_int, DataCad_int, Ativo_int) SELECT 'DocuSign', 'Assinatura 12100', '2099-12-12', 1 WHERE NOT EXISTS (SELECT 1 FROM Integracao WHERE Nome_int = 'DocuSign')")
+        Dim integracao = CInt(api.Executar("SELECT MIN(Num_int) FROM Integracao WHERE Nome_int = 'DocuSign'"))
+        api.Executar($"INSERT INTO Envelopes (NumInt_env, NumExterno_env, Descricao_env, Status_env, UsrCad_env, DataCad_env) VALUES ({integracao}, 'EXT12130', 'Contrato 12130', 2, 'U12130', '2024-03-01')")
+
+        Dim linhas = JArray.Parse(api.Postar("DocumentosDigitais/ConsultarEnvelopeDocumentosCodigoExterno", "{""EnvelopeId"":""EXT12130""}")).Select(Function(l) CStr(l)).ToList()
+        Dim desconhecido = JArray.Parse(api.Postar("DocumentosDigitais/ConsultarEnvelopeDocumentosCodigoExterno", "{""EnvelopeId"":""EXT12139""}"))
+
+        Assert.Equal({$"NumInt_env : {integracao}", "NumExterno_env : EXT12130", "Descricao_env : Contrato 12130", "Status_env : 2 / Concluído"},
+                     linhas.Where(Function(l) l.StartsWith("NumInt") OrElse l.StartsWith("NumExterno") OrElse l.StartsWith("Descricao") OrElse l.StartsWith("Status")))
+        Assert.Empty(desconhecido)
+    End Sub
 End Class
