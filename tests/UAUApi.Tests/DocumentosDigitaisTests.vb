@@ -35,4 +35,40 @@ Public Class DocumentosDigitaisTests
         Assert.Equal(2, CInt(api.Executar($"SELECT Status_env FROM Envelopes WHERE Num_env = {envelope}")))
         Assert.Equal({"Ana 2", "Beto 0"}, From nome In {"Ana", "Beto"} Select $"{nome} {api.Executar($"SELECT Status_enva FROM EnvelopesAssinaturas WHERE Nome_enva = '{nome}' AND Email_enva LIKE '%12110%'")}")
     End Sub
+
+    ''' <summary>
+    ''' ClickSign's signed notice of a closed document sets its envelope and the signer it names as completed; the same
+    ''' notice with a signature that doesn't match the body is refused and changes nothing.
+    ''' </summary>
+    <Fact>
+    Public Sub AvisoDaClickSignConcluiEnvelopeEAssinante()
+        api.Executar("INSERT INTO Integracao (Nome_int, Descr_int, DataCad_int, Ativo_int) SELECT 'ClickSign', 'Assinatura 12140', '2099-12-13', 1 WHERE NOT EXISTS (SELECT 1 FROM Integracao WHERE Nome_int = 'ClickSign')")
+        Dim integracao = CInt(api.Executar("SELECT Num_int FROM Integracao WHERE Nome_int = 'ClickSign' AND DataCad_int = (SELECT MAX(DataCad_int) FROM Integracao WHERE Nome_int = 'ClickSign')"))
+        api.Executar($"INSERT INTO IntegracaoConfig (NumInt_intc, Configuracao_intc, Valor_intc, Ativo_intc) SELECT {integracao}, 'HMAC', 'segredo12140', 1 WHERE NOT EXISTS (SELECT 1 FROM IntegracaoConfig WHERE NumInt_intc = {integracao} AND Configuracao_intc = 'HMAC')")
+        Dim segredo = CStr(api.Executar($"SELECT Valor_intc FROM IntegracaoConfig WHERE NumInt_intc = {integracao} AND Configuracao_intc = 'HMAC'"))
+        api.Executar($"INSERT INTO Envelopes (NumInt_env, NumExterno_env, Descricao_env, Status_env, UsrCad_env, DataCad_env) VALUES ({integracao}, 'REQ12140', 'Contrato 12140', 0, 'U12140', '2024-03-01')")
+        Dim envelope = CInt(api.Executar("SELECT Num_env FROM Envelopes WHERE NumExterno_env = 'REQ12140'"))
+        api.Executar($"INSERT INTO EnvelopesDocs (NumEnv_envd, Nome_envd, Extensao_envd, Ordem_envd, ParametroExterno_envd) VALUES ({envelope}, 'Contrato', 'pdf', 1, 'DOC12140')")
+        api.Executar($"INSERT INTO EnvelopesAssinaturas (NumEnvd_enva, Email_enva, Nome_enva, Status_enva, Ordem_enva) SELECT Num_envd, 'ana12140@doze.example', 'Ana 12140', 0, 1 FROM EnvelopesDocs WHERE NumEnv_envd = {envelope}")
+        Dim corpo = "{""event"":{""name"":""close""},""document"":{""key"":""DOC12140"",""signers"":[{""request_signature_key"":""REQ12140"",""email"":""ANA12140@doze.example""}]}}"
+        Dim enviar = Function(assinatura As String)
+                         Dim pedido As New HttpRequestMessage(HttpMethod.Post, "api/v1/DocumentosDigitais/ClicksignEnvelopeStatus") With {.Content = New StringContent(corpo, Text.Encoding.UTF8, "application/json")}
+                         pedido.Headers.Add("Event", "close")
+                         pedido.Headers.Add("Content-Hmac", "sha256=" & assinatura)
+                         pedido.Headers.Add("X-Forwarded-For", "54.210.30.253")
+                         Return api.Cliente.SendAsync(pedido).Result
+                     End Function
+        Dim situacao = Function() $"{api.Executar($"SELECT Status_env FROM Envelopes WHERE Num_env = {envelope}")} {api.Executar("SELECT Status_enva FROM EnvelopesAssinaturas WHERE Nome_enva = 'Ana 12140'")}"
+
+        Dim recusado = enviar(New String("0"c, 64))
+        Assert.Equal(Net.HttpStatusCode.BadRequest, recusado.StatusCode)
+        Assert.Contains("HMAC inválido!", recusado.Content.ReadAsStringAsync().Result)
+        Assert.Equal("0 0", situacao())
+
+        Using hmac As New Security.Cryptography.HMACSHA256(Text.Encoding.UTF8.GetBytes(segredo))
+            Dim aceito = enviar(BitConverter.ToString(hmac.ComputeHash(Text.Encoding.UTF8.GetBytes(corpo))).Replace("-", "").ToLower())
+            Assert.Equal(Net.HttpStatusCode.OK, aceito.StatusCode)
+        End Using
+        Assert.Equal("2 2", situacao())
+    End Sub
 End Class
