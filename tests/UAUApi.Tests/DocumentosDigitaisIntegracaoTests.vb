@@ -44,4 +44,30 @@ Public Class DocumentosDigitaisIntegracaoTests
                      linhas.Where(Function(l) l.StartsWith("NumInt") OrElse l.StartsWith("NumExterno") OrElse l.StartsWith("Descricao") OrElse l.StartsWith("Status")))
         Assert.Empty(desconhecido)
     End Sub
+
+    ''' <summary>
+    ''' With the API and a signing service set up, the active signing integrations listed are the active DocuSign and
+    ''' ClickSign ones (not an inactive one); an envelope sent for the inactive one's code is refused with that reason.
+    ''' </summary>
+    <Fact>
+    Public Sub IntegracoesAtivasEEnvioParaUmaInativa()
+        api.Executar("INSERT INTO Integracao (Nome_int, Descr_int, DataCad_int, Ativo_int) SELECT 'UauApi', 'API 12150', '2024-01-01', 1 WHERE NOT EXISTS (SELECT 1 FROM Integracao WHERE Nome_int = 'UauApi')")
+        api.Executar("INSERT INTO Integracao (Nome_int, Descr_int, DataCad_int, Ativo_int) SELECT 'DocumentosDigitais', 'Documentos 12150', '2024-01-01', 1 WHERE NOT EXISTS (SELECT 1 FROM Integracao WHERE Nome_int = 'DocumentosDigitais')")
+        api.Executar("INSERT INTO IntegracaoConfig (NumInt_intc, Configuracao_intc, Valor_intc, Ativo_intc) SELECT MIN(Num_int), 'NameViewAtiva', 'DocuSign', 1 FROM Integracao WHERE Nome_int = 'DocumentosDigitais' " &
+            "AND NOT EXISTS (SELECT 1 FROM IntegracaoConfig INNER JOIN Integracao ON Num_int = NumInt_intc WHERE Nome_int = 'DocumentosDigitais' AND Configuracao_intc = 'NameViewAtiva')")
+        api.Executar("INSERT INTO Integracao (Nome_int, Descr_int, DataCad_int, Ativo_int) SELECT 'DocuSign', 'Assinatura 12100', '2099-12-12', 1 WHERE NOT EXISTS (SELECT 1 FROM Integracao WHERE Nome_int = 'DocuSign')")
+        api.Executar("INSERT INTO Integracao (Nome_int, Descr_int, DataCad_int, Ativo_int) SELECT 'ClickSign', 'Assinatura 12140', '2099-12-13', 1 WHERE NOT EXISTS (SELECT 1 FROM Integracao WHERE Nome_int = 'ClickSign')")
+        api.Executar("INSERT INTO Integracao (Nome_int, Descr_int, DataCad_int, Ativo_int) VALUES ('ClickSign', 'Inativa 12150', '2000-01-01', 0), ('AssineOnLine', 'Outra 12150', '2000-01-01', 1)")
+        Dim numero = Function(condicao As String) CInt(api.Executar("SELECT MIN(Num_int) FROM Integracao WHERE " & condicao))
+        Dim docuSign = numero("Nome_int = 'DocuSign'"), clickSign = numero("Nome_int = 'ClickSign'"), inativa = numero("Descr_int = 'Inativa 12150'"), outra = numero("Descr_int = 'Outra 12150'")
+
+        Dim ativas = JArray.Parse(api.Postar("DocumentosDigitais/ConsultaDocumentosDigitaisAtivos", "{}"))
+        Dim envio = api.Cliente.PostAsync("api/v1/DocumentosDigitais/EnviarEnvelopeDeDocumento", New StringContent($"{{""CodigoDoSistema"":{inativa}," &
+            """ListaDePessoas"":[{""Email_enva"":""ana12150@doze.example"",""Nome_enva"":""Ana"",""Ordem_enva"":1}],""ListaDeDocumentos"":[{""DocumentoBase64_envd"":""QUJD"",""Extensao_envd"":""*.pdf"",""Nome_envd"":""Contrato"",""Ordem_envd"":1}]}}",
+            Text.Encoding.UTF8, "application/json")).Result
+
+        Assert.Equal({docuSign, clickSign}.OrderBy(Function(i) i), ativas.Select(Function(i) CInt(i("Id"))).Where(Function(i) {docuSign, clickSign, inativa, outra}.Contains(i)).OrderBy(Function(i) i))
+        Assert.Equal(Net.HttpStatusCode.BadRequest, envio.StatusCode)
+        Assert.Contains("Codigo do sistema invalido, ou inativo.", envio.Content.ReadAsStringAsync().Result)
+    End Sub
 End Class
