@@ -17,4 +17,15 @@ Public Class CorEquipamentoTests
         Assert.Equal("7000", codigo)
         Assert.Equal("Amarelo 7000", api.Executar("SELECT DescCor_CorEqu FROM CorEquipamento WHERE Codigo_CorEqu = 7000"))
     End Sub
+
+    ''' <summary>Deleting a colour removes its row and answers no message.</summary>
+    <Fact>
+    Public Sub ExcluirCorRemoveALinha()
+        api.Permitir("PTCOREQUIPAMENTO")
+        api.Executar("INSERT INTO CorEquipamento (Codigo_CorEqu, DescCor_CorEqu) VALUES (11000, 'Verde')")
+
+        Assert.Equal("""""", api.Postar("CorEquipamento/ExcluirDados", "{""codigo"":""11000"",""usuario_logado"":""""}"))
+
+        Assert.Equal(0, CInt(api.Executar("SELECT COUNT(*) FROM CorEquipamento WHERE Codigo_CorEqu = 11000")))
+    End Sub
 End Class
