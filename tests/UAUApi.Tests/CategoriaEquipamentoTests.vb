@@ -17,4 +17,15 @@ Public Class CategoriaEquipamentoTests
         Assert.Equal("7000", codigo)
         Assert.Equal("Pesados 7000", api.Executar("SELECT DescCategoria_CatEqu FROM CategoriaEquipamento WHERE Codigo_CatEqu = 7000"))
     End Sub
+
+    ''' <summary>Deleting a category removes its row and answers no message.</summary>
+    <Fact>
+    Public Sub ExcluirCategoriaRemoveALinha()
+        api.Permitir("PTCATEGORIAEQUIPAMENTO")
+        api.Executar("INSERT INTO CategoriaEquipamento (Codigo_CatEqu, DescCategoria_CatEqu) VALUES (11000, 'Leves')")
+
+        Assert.Equal("""""", api.Postar("CategoriaEquipamento/ExcluirDados", "{""codigo"":""11000"",""usuario_logado"":""""}"))
+
+        Assert.Equal(0, CInt(api.Executar("SELECT COUNT(*) FROM CategoriaEquipamento WHERE Codigo_CatEqu = 11000")))
+    End Sub
 End Class
