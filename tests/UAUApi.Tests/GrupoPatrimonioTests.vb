@@ -16,4 +16,14 @@ Public Class GrupoPatrimonioTests
 
         Assert.Equal("Veiculos leves", CStr(api.Executar("SELECT Descricao_GrPat FROM GrupoPatrimonio WHERE Codigo_GrPat = 8000")))
     End Sub
+
+    ''' <summary>Deleting an asset group removes its row.</summary>
+    <Fact>
+    Public Sub ExcluirGrupoRemoveALinha()
+        api.Executar("INSERT INTO GrupoPatrimonio (Codigo_GrPat, Descricao_GrPat) VALUES (11000, 'Maquinas')")
+
+        api.Postar("GrupoPatrimonio/ExcluirGrupoPatrimonio", "{""codigogrupo_pat"":11000}")
+
+        Assert.Equal(0, CInt(api.Executar("SELECT COUNT(*) FROM GrupoPatrimonio WHERE Codigo_GrPat = 11000")))
+    End Sub
 End Class
