@@ -23,4 +23,15 @@ Public Class AbastecimentoTests
 
         Assert.Equal(120.0, CDbl(api.Executar("SELECT HodometroInicial_Abas FROM Abastecimento WHERE NumPatEqu_Abas = 1300 AND NumSeq_Abas = 2")))
     End Sub
+
+    ''' <summary>Deleting a fill-up removes that sequence of the equipment and leaves its other ones.</summary>
+    <Fact>
+    Public Sub ExcluirAbastecimentoRemoveSoASequencia()
+        api.Permitir("PTABASTECIMENTO")
+        api.Executar("INSERT INTO Abastecimento (NumPatEqu_Abas, NumSeq_Abas, Qtde_Abas) VALUES (11000, 1, 10), (11000, 2, 20)")
+
+        Assert.Equal("true", api.Postar("Abastecimento/ExcluirAbastecimento", "{""codigo_equipamento"":11000,""numero_sequencia"":1,""usuario_logado"":""""}"))
+
+        Assert.Equal(2, CInt(api.Executar("SELECT SUM(NumSeq_Abas) FROM Abastecimento WHERE NumPatEqu_Abas = 11000")))
+    End Sub
 End Class
