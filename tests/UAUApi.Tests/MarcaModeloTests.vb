@@ -16,4 +16,17 @@ Public Class MarcaModeloTests
         Dim linhas = JArray.Parse(api.Postar("MarcaModelo/ConsultarMarcas", "{""tipo_consulta"":1,""filtro"":""Cater%2001""}"))(0)("MyTable").Skip(1)
         Assert.Equal({"CAT2001"}, linhas.Select(Function(l) CStr(l("Codigo_marc"))))
     End Sub
+
+    ''' <summary>A brand saved as an inclusion (8) is added, saved as an alteration (16) is changed, and then deleted.</summary>
+    <Fact>
+    Public Sub MarcaEIncluidaAlteradaEExcluida()
+        For Each gravacao In {(8, "Volvo"), (16, "Volvo 11000")}
+            api.Postar("MarcaModelo/GravarMarca", "{""tipo_operacao"":" & gravacao.Item1 & ",""dados_marca"":{""codigo_marc"":""M11000"",""desc_marc"":""" & gravacao.Item2 & """}}")
+        Next
+        Assert.Equal("Volvo 11000", CStr(api.Executar("SELECT Desc_marc FROM MarcaModelo WHERE Codigo_marc = 'M11000'")))
+
+        api.Postar("MarcaModelo/ExcluirMarca", "{""codigo_marca"":""M11000""}")
+
+        Assert.Equal(0, CInt(api.Executar("SELECT COUNT(*) FROM MarcaModelo WHERE Codigo_marc = 'M11000'")))
+    End Sub
 End Class
