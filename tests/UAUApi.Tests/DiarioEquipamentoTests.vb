@@ -20,4 +20,29 @@ Public Class DiarioEquipamentoTests
         Dim linhas = JArray.Parse(api.Postar("DiarioEquipamento/ConsultarDadosPorCodigoEPeriodo", "{""codigo"":1400,""periodo_de"":""2024-03-01"",""periodo_ate"":""2024-03-31"",""operador"":-1}"))(0)("DiarioEquipamento").Skip(1)
         Assert.Equal({2, 3}, linhas.Select(Function(l) CInt(l("NumSeq_DiaEqu"))).OrderBy(Function(n) n))
     End Sub
+
+    ''' <summary>
+    ''' A new diary entry is saved under the equipment's next sequence; the next sequence and starting reading then
+    ''' follow it, and deleting it removes it.
+    ''' </summary>
+    <Fact>
+    Public Sub DiarioEGravadoSugereOProximoEEExcluido()
+        api.Permitir("PTAPONTAMENTODIARIO")
+        api.Executar("INSERT INTO Pessoas (Cod_pes, Nome_pes) VALUES (11000, 'Operador')")
+        api.Executar("INSERT INTO Patrimonio (Num_Pat, Empresa_Pat, Obra_Pat) VALUES (11000, 11, 'DE11')")
+        api.Executar("INSERT INTO Equipamento (NumPat_Equ, TipoControle_Equ) VALUES (11000, 0)")
+
+        Dim sequencia = api.Postar("DiarioEquipamento/GravarDados", "{""usuario_logado"":"""",""info_dados"":{""NumPatEqu_DiaEqu"":11000," &
+            """DataSaida_DiaEqu"":""2024-03-01T08:00:00"",""HorimetroSaida_DiaEqu"":100,""DataRetorno_DiaEqu"":""2024-03-01T17:00:00"",""HorimetroRetorno_DiaEqu"":150," &
+            """Origem_DiaEqu"":""Patio"",""Destino_DiaEqu"":""Obra"",""DescServ_DiaEqu"":""Terraplenagem"",""CodOperador_DiaEqu"":11000," &
+            """EmpObrLotacao_DiaEqu"":11,""CodObrLotacao_DiaEqu"":""DE11"",""DataAlt_DiaEqu"":""2024-03-01""}}")
+
+        Assert.Equal("1", sequencia)
+        Assert.Equal("Terraplenagem", CStr(api.Executar("SELECT DescServ_DiaEqu FROM DiarioEquipamento WHERE NumPatEqu_DiaEqu = 11000 AND NumSeq_DiaEqu = 1")))
+        Assert.Equal("2", api.Postar("DiarioEquipamento/GerarProximoCodigo", "{""codigo"":11000}"))
+        Assert.Equal("150.0", api.Postar("DiarioEquipamento/GerarProximoHodometroInicial", "{""codigo"":11000,""usuario_logado"":""""}"))
+
+        Assert.Equal("true", api.Postar("DiarioEquipamento/ExcluirDados", "{""codigo"":11000,""numero_sequencia"":1,""usuario_logado"":""""}"))
+        Assert.Equal(0, CInt(api.Executar("SELECT COUNT(*) FROM DiarioEquipamento WHERE NumPatEqu_DiaEqu = 11000")))
+    End Sub
 End Class
