@@ -25,4 +25,33 @@ Public Class RevisaoPatrimonioTests
         Assert.Equal({"I8020"}, insumos(8020))
         Assert.Equal({"I8021"}, insumos(8021))
     End Sub
+
+    ''' <summary>
+    ''' An asset's revision is added (8) and altered (16); its items are replaced when saved; it can't be deleted while it has
+    ''' items, and is once they are saved as none.
+    ''' </summary>
+    <Fact>
+    Public Sub RevisaoDoAtivoGravadaComItensEExcluida()
+        api.Executar("INSERT INTO InsumosGeral (Cod_ins, Descr_ins, Unid_ins) VALUES ('I11000', 'Filtro', 'U1100')")
+        api.Executar("INSERT INTO Unidade (Cod_Un, Descricao_Un) VALUES ('U1100', 'Peca')")
+        api.Executar("INSERT INTO SubGrupoPatrimonio (Codigo_SubGrPat, Descricao_SubGrPat, CodGrPat_SubGrPat) VALUES (11000, 'Esteira', 11000)")
+        api.Executar("INSERT INTO RevisaoGeral (Codigo_RevGer, Descricao_RevGer) VALUES (11001, 'Revisao 11001')")
+        For Each gravacao In {(8, 250), (16, 500)}
+            api.Postar("RevisaoPatrimonio/GravarDadosRevisaoPatrimonio", "{""tipo_operacao"":" & gravacao.Item1 & ",""dados_revisao"":{""numpat_revpat"":11000," &
+                """codrevger_revpat"":11001,""frequtilizacao_revpat"":" & gravacao.Item2 & ",""antutilizacao_revpat"":20,""datainicial_revpat"":""2024-03-01"",""dataalt_revpat"":""2024-03-01""}}")
+        Next
+        Assert.Equal(500.0, CDbl(api.Executar("SELECT FreqUtilizacao_RevPat FROM RevisaoPatrimonio WHERE NumPat_RevPat = 11000 AND CodRevGer_RevPat = 11001")))
+
+        api.Postar("RevisaoPatrimonio/GravarItensRevisaoPatrimonio", "{""codigo_revisao"":11001,""numero_patrimonio"":11000,""itens_revisao"":[{""NumPat_ItensRevPat"":11000," &
+            """CodRevGer_ItensRevPat"":11001,""NumSeq_ItensRevPat"":1,""CodIns_ItensRevPat"":""I11000"",""Quantidade_ItensRevPat"":2,""CodUn_ItensRevPat"":""U1100""," &
+            """CodSubGrPat_ItensRevPat"":11000,""DataAlt_ItensRevPat"":""2024-03-01"",""UsrAlt_ItensRevPat"":""ANA""}]}")
+        Assert.Equal(2, CInt(api.Executar("SELECT Quantidade_ItensRevPat FROM ItensRevisaoPatrimonio WHERE NumPat_ItensRevPat = 11000 AND CodRevGer_ItensRevPat = 11001")))
+
+        Assert.Contains("possui itens cadastrados", api.Postar("RevisaoPatrimonio/ExcluirDadosRevisaoPatrimonio", "{""numero_patrimonio"":11000,""codigo_revisao"":11001}"))
+        api.Postar("RevisaoPatrimonio/GravarItensRevisaoPatrimonio", "{""codigo_revisao"":11001,""numero_patrimonio"":11000,""itens_revisao"":[]}")
+        api.Postar("RevisaoPatrimonio/ExcluirDadosRevisaoPatrimonio", "{""numero_patrimonio"":11000,""codigo_revisao"":11001}")
+
+        Assert.Equal(0, CInt(api.Executar("SELECT COUNT(*) FROM ItensRevisaoPatrimonio WHERE NumPat_ItensRevPat = 11000")))
+        Assert.Equal(0, CInt(api.Executar("SELECT COUNT(*) FROM RevisaoPatrimonio WHERE NumPat_RevPat = 11000")))
+    End Sub
 End Class
