@@ -29,4 +29,38 @@ Public Class RevisaoProgramadaTests
         Assert.Equal("OL3001 1", api.Executar("SELECT MIN(CodIns_ItensMnt) + ' ' + CAST(COUNT(*) AS VARCHAR) FROM ItensManut WHERE NumPat_ItensMnt = 3001"))
         Assert.Equal(3, CInt(api.Executar("SELECT Status_RevProg FROM RevisaoProgramada WHERE NumPat_RevProg = 3001")))
     End Sub
+
+    ''' <summary>
+    ''' A new programmed revision takes the asset's next number; saving its items updates those sent, inserts the new ones
+    ''' and drops a left-out one of origin 2; deleting the revision deletes its items too.
+    ''' </summary>
+    <Fact>
+    Public Sub RevisaoGravadaComItensEExcluida()
+        For Each comando In {
+            "INSERT INTO InsumosGeral (Cod_ins, Descr_ins) VALUES ('I11010', 'Oleo'), ('I11011', 'Filtro')",
+            "INSERT INTO Unidade (Cod_Un, Descricao_Un) VALUES ('U1101', 'Litro')",
+            "INSERT INTO SubGrupoPatrimonio (Codigo_SubGrPat, Descricao_SubGrPat) VALUES (11010, 'Caminhoes')",
+            "INSERT INTO RevisaoGeral (Codigo_RevGer, Descricao_RevGer) VALUES (11010, 'Troca de oleo')",
+            "INSERT INTO Patrimonio (Num_Pat, Empresa_Pat, Obra_Pat, CodIns_Pat, CodPat_Pat, Status_Pat) VALUES (11010, 11, '11010', 'I11010', 'CAM-11', 0)",
+            "INSERT INTO Equipamento (NumPat_Equ, Placa_Equ) VALUES (11010, 'ABC1101')",
+            "INSERT INTO RevisaoProgramada (NumPat_RevProg, CodRevPat_RevProg, Num_RevProg, Programacao_RevProg, Status_RevProg) VALUES (11010, 11010, 1, 0, 0)"}
+            api.Executar(comando)
+        Next
+        api.Postar("RevisaoProgramada/GravarDadosRevisaoProgramada", "{""dadosrevisao_programada"":{""numpat_revprog"":11010,""codrevpat_revprog"":11010,""num_revprog"":0," &
+            """programacao_revprog"":0,""status_revprog"":0,""dataprevista_revprog"":""2024-06-01"",""dataalt_revprog"":""2024-03-01"",""usralt_revprog"":""ANA""}}")
+        Assert.Equal(2, CInt(api.Executar("SELECT Num_RevProg FROM RevisaoProgramada WHERE NumPat_RevProg = 11010 AND DataPrevista_RevProg = '2024-06-01'")))
+
+        Dim item = Function(sequencia As Integer, insumo As String, quantidade As Integer) "{""codrevprog_itensrevprog"":11010,""numpat_itensrevprog"":11010,""numrevprog_itensrevprog"":2," &
+            """numseq_itensrevprog"":" & sequencia & ",""codins_itensrevprog"":""" & insumo & """,""quantidade_itensrevprog"":" & quantidade & ",""codun_itensrevprog"":""U1101""," &
+            """valorunit_itensrevprog"":10,""tarefa_itensrevprog"":0,""origem_itensrevprog"":2,""codsubgrpat_itensrevprog"":11010,""dataalt_itensrevprog"":""2024-03-01"",""usralt_itensrevprog"":""ANA""}"
+        Dim gravar = Sub(itens As String) api.Postar("RevisaoProgramada/GravarItensRevisaoProgramada",
+            "{""numero_revisao"":2,""codigo_revisao"":11010,""numero_patrimonio"":11010,""itens_revisao"":[" & itens & "]}")
+        gravar(item(1, "I11010", 20) & "," & item(2, "I11011", 1))
+        gravar(item(1, "I11010", 25))
+        Assert.Equal("1 25", CStr(api.Executar("SELECT CAST(COUNT(*) AS VARCHAR) + ' ' + CAST(CAST(MAX(Quantidade_ItensRevProg) AS INT) AS VARCHAR) FROM ItensRevisaoProgramada WHERE NumPat_ItensRevProg = 11010")))
+
+        api.Postar("RevisaoProgramada/ExcluirRevisaoProgramada", "{""dadosrevisao_programada"":{""numpat_revprog"":11010,""codrevpat_revprog"":11010,""num_revprog"":2}}")
+        Assert.Equal(0, CInt(api.Executar("SELECT COUNT(*) FROM ItensRevisaoProgramada WHERE NumPat_ItensRevProg = 11010")))
+        Assert.Equal(1, CInt(api.Executar("SELECT COUNT(*) FROM RevisaoProgramada WHERE NumPat_RevProg = 11010")))
+    End Sub
 End Class
