@@ -1,3 +1,4 @@
+Imports System.Net
 Imports Newtonsoft.Json.Linq
 
 <Collection("Api")>
@@ -19,5 +20,40 @@ Public Class ManutencaoPatrimonioTests
         Assert.Equal("1", JObject.Parse(texto).Value(Of String)("Mensagem"))
         Assert.Equal("Troca de óleo", api.Executar("SELECT Obs_Mnt FROM Manutencao WHERE NumPat_Mnt = 2004 AND Num_Mnt = 1"))
         Assert.Equal(6, CInt(api.Executar("SELECT Status_Pat FROM Patrimonio WHERE Num_Pat = 2004")))
+    End Sub
+
+    ''' <summary>
+    ''' Saving a maintenance's items inserts them; saving again updates the ones sent and deletes the ones left out.
+    ''' </summary>
+    <Fact>
+    Public Sub ItensDaManutencaoSaoGravadosEDepoisSubstituidos()
+        api.Executar("INSERT INTO InsumosGeral (Cod_ins, Descr_ins) VALUES ('I11020', 'Pneu'), ('I11021', 'Oleo')")
+        api.Executar("INSERT INTO UnidInsumoGeral (CodIns_UnIns, CodUn_UnIns, Padrao_UnIns) VALUES ('I11020', 'UN', 1), ('I11021', 'L', 1)")
+        Dim item = Function(numero As Integer, insumo As String, quantidade As Integer) "{""num_itensmnt"":" & numero & ",""nummnt_itensmnt"":1,""numpat_itensmnt"":11020," &
+            """codins_itensmnt"":""" & insumo & """,""insumo_itensmnt"":""" & insumo & """,""qtde_itensmnt"":" & quantidade & ",""precounit_itensmnt"":100," &
+            """usralt_itensmnt"":""ANA"",""dataalt_itensmnt"":""2024-03-01"",""tipo_itensmnt"":0,""codun_itensmnt"":""UN""}"
+        Dim gravar = Sub(itens As String) api.Postar("ManutencaoPatrimonio/GravarItensManutencao",
+            "{""numero_manutencao"":1,""numero_patrimonio"":11020,""itens_manutencao"":[" & itens & "]}")
+
+        gravar(item(1, "I11020", 4) & "," & item(2, "I11021", 10))
+        Assert.Equal(2, CInt(api.Executar("SELECT COUNT(*) FROM ItensManut WHERE NumPat_ItensMnt = 11020 AND NumMnt_ItensMnt = 1")))
+
+        gravar(item(1, "I11020", 2))
+        Assert.Equal("I11020 2", CStr(api.Executar("SELECT MIN(CodIns_ItensMnt) + ' ' + CAST(CAST(SUM(Qtde_ItensMnt) AS INT) AS VARCHAR) FROM ItensManut WHERE NumPat_ItensMnt = 11020")))
+        Assert.Equal(1, CInt(api.Executar("SELECT COUNT(*) FROM ItensManut WHERE NumPat_ItensMnt = 11020")))
+    End Sub
+
+    ''' <summary>A maintenance still 'Criada' (0) with nothing linked is deleted; one past it (1) stays, with the reason answered.</summary>
+    <Fact>
+    Public Sub SoManutencaoCriadaEExcluida()
+        api.Executar("INSERT INTO Manutencao (NumPat_Mnt, Num_Mnt, Empresa_Mnt, Obra_Mnt, Status_Mnt) VALUES (11021, 1, 11, 'M1102', 0), (11021, 2, 11, 'M1102', 1)")
+
+        api.Postar("ManutencaoPatrimonio/ExcluirManutencaoPatrimonio", "{""numero_manutencao"":1,""numero_patrimonio"":11021}")
+        Dim recusa = api.Cliente.PostAsync("api/v1/ManutencaoPatrimonio/ExcluirManutencaoPatrimonio", New StringContent(
+            "{""numero_manutencao"":2,""numero_patrimonio"":11021}", Text.Encoding.UTF8, "application/json")).Result
+        Assert.Equal(HttpStatusCode.BadRequest, recusa.StatusCode)
+        Assert.Contains("'Criada'", recusa.Content.ReadAsStringAsync().Result)
+
+        Assert.Equal(2, CInt(api.Executar("SELECT SUM(Num_Mnt) FROM Manutencao WHERE NumPat_Mnt = 11021")))
     End Sub
 End Class
