@@ -20,4 +20,29 @@ Public Class EquipamentoTests
         Assert.Equal("ABC2005", api.Executar("SELECT Placa_Equ FROM Equipamento WHERE NumPat_Equ = 2005"))
         Assert.Equal("D2005", api.Executar("SELECT CodTComb_Cequ FROM CombEquipamento WHERE NumPatEqu_Cequ = 2005"))
     End Sub
+
+    ''' <summary>
+    ''' An equipment's fuel types become those sent (the one left out is unlinked, the new one linked); one link is then
+    ''' undone by itself, and deleting the equipment takes its remaining links with it.
+    ''' </summary>
+    <Fact>
+    Public Sub CombustiveisVinculadosDesvinculadosEEquipamentoExcluido()
+        api.Permitir("PTCADVEICEQUI")
+        api.Executar("INSERT INTO Equipamento (NumPat_Equ, Placa_Equ) VALUES (11030, 'EQP1103')")
+        api.Executar("INSERT INTO CombEquipamento (NumPatEqu_Cequ, CodTComb_Cequ) VALUES (11030, 'A1103'), (11030, 'B1103')")
+        Dim combustiveis = "[{\""CombEquipamento\"":[{\""Codigo_TComb\"":\""System.String\"",\""Descricao_TComb\"":\""System.String\""}," &
+            "{\""Codigo_TComb\"":\""B1103\"",\""Descricao_TComb\"":\""Etanol\""},{\""Codigo_TComb\"":\""C1103\"",\""Descricao_TComb\"":\""Diesel\""}]}]"
+        Dim vinculos = Function() String.Join(",", Enumerable.Range(0, CInt(api.Executar("SELECT COUNT(*) FROM CombEquipamento WHERE NumPatEqu_Cequ = 11030"))).
+            Select(Function(i) CStr(api.Executar($"SELECT CodTComb_Cequ FROM CombEquipamento WHERE NumPatEqu_Cequ = 11030 ORDER BY CodTComb_Cequ OFFSET {i} ROWS FETCH NEXT 1 ROWS ONLY"))))
+
+        api.Postar("Equipamento/VincularOuDesvincularTipoCombustivelAoEquipamento", "{""codigo_equipamento"":11030,""usuario"":""ANA"",""datasettipo_combustivel_json"":""" & combustiveis & """}")
+        Assert.Equal("B1103,C1103", vinculos())
+
+        api.Postar("Equipamento/DesfazerVinculoTipoCombustivelComEquipamento", "{""codigotipo_combustivel"":""B1103"",""codigo_equipamento"":11030}")
+        Assert.Equal("C1103", vinculos())
+
+        Assert.Equal("""""", api.Postar("Equipamento/ExcluirEquipamento", "{""codigo_equipamento"":11030,""usuario"":""""}"))
+        Assert.Equal("", vinculos())
+        Assert.Equal(0, CInt(api.Executar("SELECT COUNT(*) FROM Equipamento WHERE NumPat_Equ = 11030")))
+    End Sub
 End Class
