@@ -1,3 +1,5 @@
+Imports Newtonsoft.Json.Linq
+
 <Collection("Api")>
 Public Class EstruturaTests
     Private ReadOnly api As ApiFixture
@@ -14,5 +16,24 @@ Public Class EstruturaTests
         api.Postar("Estrutura/InserirItemDeEstrutura", "{""codigoItem"":""E7000"",""descricaoItem"":""  Fundacao 7000 ""}")
 
         Assert.Equal("Fundacao 7000|0", api.Executar("SELECT Desc_cger + '|' + CAST(AtInat_cger AS VARCHAR(3)) FROM ItensDeEstrutura WHERE Codigo_cger = 'E7000'"))
+    End Sub
+
+    ''' <summary>
+    ''' A new structure gets a code and a header row; an item goes in under a sequence; deleting that sequence takes its
+    ''' row and deleting "0" the whole structure.
+    ''' </summary>
+    <Fact>
+    Public Sub EstruturaComItemInseridaEExcluida()
+        api.Permitir("GECODGER")
+        api.Executar("INSERT INTO ItensDeEstrutura (Codigo_cger, Desc_cger, AtInat_cger) VALUES ('E11000', 'Alvenaria', 0)")
+
+        Dim codigo = JObject.Parse(api.Postar("Estrutura/InserirEstrutura", "{""descricao"":""Estrutura 11000""}")).Value(Of Integer)("codigoEstrutura")
+        api.Postar("Estrutura/InserirItemNaEstrutura", "{""codigoEstrutura"":" & codigo & ",""sequencia"":""1"",""tipoEstrutura"":0,""codigoItem"":""E11000""}")
+        Assert.Equal("Estrutura 11000", CStr(api.Executar($"SELECT Descricao_Est FROM Estruturas WHERE CodEstru_Est = {codigo} AND Sequencia_Est = '1' AND CodItem_Est = 'E11000'")))
+
+        api.Postar("Estrutura/ExcluirEstrutura", "{""codigoEstrutura"":" & codigo & ",""sequencia"":""1""}")
+        Assert.Equal(1, CInt(api.Executar($"SELECT COUNT(*) FROM Estruturas WHERE CodEstru_Est = {codigo}")))
+        api.Postar("Estrutura/ExcluirEstrutura", "{""codigoEstrutura"":" & codigo & ",""sequencia"":""0""}")
+        Assert.Equal(0, CInt(api.Executar($"SELECT COUNT(*) FROM Estruturas WHERE CodEstru_Est = {codigo}")))
     End Sub
 End Class
