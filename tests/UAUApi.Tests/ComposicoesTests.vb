@@ -1,3 +1,5 @@
+Imports System.Net
+
 <Collection("Api")>
 Public Class ComposicoesTests
     Private ReadOnly api As ApiFixture
@@ -17,5 +19,39 @@ Public Class ComposicoesTests
 
         Assert.Equal("MIL 0.035 420", String.Join(" ", From coluna In {"Unid_cins", "CAST(Coef_cins AS FLOAT)", "CAST(Preco_cins AS FLOAT)"}
                                                       Select Convert.ToString(api.Executar($"SELECT {coluna} FROM CompInsGeral WHERE Comp_cins = 'C7001' AND Ins_cins = 'I7001'"), Globalization.CultureInfo.InvariantCulture)))
+    End Sub
+
+    ''' <summary>An input of a composition gets the coefficient and price sent; one of a confirmed (1) composition is refused.</summary>
+    <Fact>
+    Public Sub InsumoDaComposicaoAlteradoSoSeElaNaoEstiverConfirmada()
+        api.Executar("INSERT INTO Composicoes (Cod_comp, Descr_comp, Unid_comp, Status_comp) VALUES ('C11050', 'Reboco 11050', 'M2', 0), ('C11051', 'Reboco 11051', 'M2', 1)")
+        api.Executar("INSERT INTO CompInsGeral (Comp_cins, Ins_cins, Coef_cins, Preco_cins, Unid_cins) VALUES ('C11050', 'I11050', 1, 10, 'SC'), ('C11051', 'I11050', 1, 10, 'SC')")
+        Dim alterar = Function(composicao As String) api.Cliente.PostAsync("api/v1/Composicoes/AlterarInsumoComposicoesGeral", New StringContent(
+            "{""codComposicao"":""" & composicao & """,""codInsumo"":""I11050"",""coeficiente"":0.5,""preco"":32}", Text.Encoding.UTF8, "application/json")).Result.StatusCode
+
+        Assert.Equal(HttpStatusCode.OK, alterar("C11050"))
+        Assert.Equal(HttpStatusCode.BadRequest, alterar("C11051"))
+
+        Assert.Equal("0.5 32", Convert.ToString(api.Executar("SELECT CAST(Coef_cins AS FLOAT) FROM CompInsGeral WHERE Comp_cins = 'C11050'"), Globalization.CultureInfo.InvariantCulture) & " " &
+            Convert.ToString(api.Executar("SELECT CAST(Preco_cins AS FLOAT) FROM CompInsGeral WHERE Comp_cins = 'C11050'"), Globalization.CultureInfo.InvariantCulture))
+        Assert.Equal(10, CInt(api.Executar("SELECT Preco_cins FROM CompInsGeral WHERE Comp_cins = 'C11051'")))
+    End Sub
+
+    ''' <summary>An input put into a heavy-work composition keeps its productive and unproductive coefficients and DMT; altering it changes them.</summary>
+    <Fact>
+    Public Sub InsumoNaComposicaoPesadaInseridoEAlterado()
+        api.Executar("INSERT INTO Composicoes (Cod_comp, Descr_comp, Unid_comp, Status_comp) VALUES ('C11052', 'Escavacao 11052', 'M3', 0)")
+        api.Executar("INSERT INTO InsumosGeral (Cod_ins, Descr_ins, Tipo_ins, Encargo_ins) VALUES ('I11052', 'Caminhao 11052', 5, 0)")
+        api.Executar("INSERT INTO UnidInsumoGeral (CodIns_UnIns, CodUn_UnIns, Padrao_UnIns) VALUES ('I11052', 'H', 1)")
+        Dim pesada = Function(coefProd As Integer) "{""codComposicao"":""C11052"",""codInsumo"":""I11052"",""tipoItem"":0,""coeficiente"":1,""preco"":250," &
+            """coefProd"":" & coefProd & ",""coefImProd"":0.2,""dMT"":5}"
+        Dim valores = Function() String.Join(" ", From coluna In {"CoefProd_cins", "CoefImProd_cins", "DMT_cins"}
+                                                   Select Convert.ToString(api.Executar($"SELECT CAST({coluna} AS FLOAT) FROM CompInsGeral WHERE Comp_cins = 'C11052' AND Ins_cins = 'I11052'"), Globalization.CultureInfo.InvariantCulture))
+
+        api.Postar("Composicoes/InserirInsumoComposicoesGeralPesada", pesada(1))
+        Assert.Equal("1 0.2 5", valores())
+
+        api.Postar("Composicoes/AlterarInsumoComposicoesGeralPesada", pesada(3))
+        Assert.Equal("3 0.2 5", valores())
     End Sub
 End Class
