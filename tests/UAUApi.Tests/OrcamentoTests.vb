@@ -53,4 +53,29 @@ Public Class OrcamentoTests
         Assert.Equal("I6000 un", api.Executar("SELECT Ins_cio + ' ' + CodUn_InsO FROM CInsOrca INNER JOIN InsumoOrca ON Empresa_InsO = Empresa_cio AND Obra_InsO = Obra_cio AND CodOrc_InsO = NumOrca_cio AND CodIns_InsO = Ins_cio WHERE Empresa_cio = 6000 AND Comp_cio = 'C6000'"))
         Assert.Equal(12.5D, CDec(api.Executar("SELECT Coef_cio * Preco_cio FROM CInsOrca WHERE Empresa_cio = 6000 AND Comp_cio = 'C6000'")))
     End Sub
+
+    ''' <summary>
+    ''' A month of a budget service's schedule is put in with its quantity, altered to another and then deleted.
+    ''' </summary>
+    <Fact>
+    Public Sub CronogramaDoServicoIncluidoAlteradoEExcluido()
+        api.Permitir("OBORCOBR")
+        For Each comando In {
+            "INSERT INTO Empresas (Codigo_emp, Desc_emp) VALUES (11060, 'Onze mil')",
+            "INSERT INTO Obras (Empresa_obr, Cod_obr, Descr_obr, Status_obr) VALUES (11060, 'O1106', 'Torre', 0)",
+            "INSERT INTO Orcamento (Empresa_orc, Obra_orc, Cod_orc, Desc_orc) VALUES (11060, 'O1106', 1, 'Torre')",
+            "INSERT INTO Planilha (Empresa_pla, Obra_pla, NumOrca_pla, Serv_pla, Item_pla, Qdade_pla, Descr_pla, Unid_pla) VALUES (11060, 'O1106', 1, 'S1106', '01', 100, 'Alvenaria', 'm2')"}
+            api.Executar(comando)
+        Next
+        Dim cronograma = Function(quantidade As Integer) "{""usuario"":""API"",""empresa"":11060,""obra"":""O1106"",""numOrcamento"":1,""item"":""01"",""servico"":""S1106""," &
+            """periodo"":""2024-03-01"",""quantidade"":" & quantidade & "}"
+        Dim gravada = Function() api.Executar("SELECT CAST(SUM(Qtde_plm) AS INT) FROM PlanilhaCronograma WHERE Empresa_plm = 11060")
+
+        api.Postar("Orcamento/InserirPlanilhaCronograma", cronograma(40))
+        Assert.Equal(40, CInt(gravada()))
+        api.Postar("Orcamento/AlterarPlanilhaCronograma", cronograma(60))
+        Assert.Equal(60, CInt(gravada()))
+        api.Postar("Orcamento/ExcluirPlanilhaCronograma", cronograma(60))
+        Assert.Equal(0, CInt(api.Executar("SELECT COUNT(*) FROM PlanilhaCronograma WHERE Empresa_plm = 11060")))
+    End Sub
 End Class
