@@ -18,4 +18,54 @@ Public Class DiarioObraTests
         Dim linhas = JArray.Parse(api.Postar("DiarioObra/ConsultarDadosDiariosDeObra", "{""codigo_empresa"": 40, ""codigo_obra"": ""D1"", ""status"": ""0""}"))(0)("Table").Skip(1)
         Assert.Equal({"1 Quarenta Torre"}, linhas.Select(Function(l) $"{l("Num_dob")} {l("Desc_emp")} {l("Descr_obr")}"))
     End Sub
+
+    ''' <summary>
+    ''' A work's diary is saved open by a user with the diary's rights, then closed (1), and deleting it takes its
+    ''' occurrences with it (the rights asked for are those of the user who saved it).
+    ''' </summary>
+    <Fact>
+    Public Sub DiarioGravadoFechadoEExcluidoComSuasOcorrencias()
+        api.Executar("INSERT INTO Usuarios (Login_usr, Nome_usr) VALUES ('U11070', 'Mestre de obras')")
+        api.Executar("INSERT INTO UsrProg (User_up, Prog_up, Atrib_up) VALUES ('U11070', 'OBDIARIOOBRA', 126)")
+        api.Postar("DiarioObra/GravarDiarioObra", "{""empresa"":11070,""obra"":""D1107"",""data_diario"":""2024-03-01"",""status_diario"":0,""usuario_cad"":""U11070""}")
+        Dim numero = CInt(api.Executar("SELECT Num_dob FROM DiarioObra WHERE Empresa_dob = 11070 AND Obra_dob = 'D1107'"))
+
+        api.Postar("DiarioObra/AtualizarDiarioObra", "{""numero"":" & numero & ",""status_diario"":1}")
+        Assert.True(CBool(api.Executar($"SELECT Status_dob FROM DiarioObra WHERE Num_dob = {numero}")))
+
+        api.Executar("INSERT INTO OcorrenciasObra (Descricao_ocob) VALUES ('Chuva 11070')")
+        api.Executar($"INSERT INTO OcorrenciaDiarioObra (NumOco_odo, NumDiario_odo, Motivo_odo) SELECT Num_ocob, {numero}, 'Chuva' FROM OcorrenciasObra WHERE Descricao_ocob = 'Chuva 11070'")
+        api.Postar("DiarioObra/ExcluirDiarioObra", "{""numero"":" & numero & "}")
+        Assert.Equal(0, CInt(api.Executar($"SELECT COUNT(*) FROM DiarioObra WHERE Num_dob = {numero}")))
+        Assert.Equal(0, CInt(api.Executar($"SELECT COUNT(*) FROM OcorrenciaDiarioObra WHERE NumDiario_odo = {numero}")))
+    End Sub
+
+    ''' <summary>An occurrence is registered with its description, altered and deleted.</summary>
+    <Fact>
+    Public Sub OcorrenciaCadastradaAlteradaEExcluida()
+        api.Postar("DiarioObra/GravarOcorrenciaObra", "{""descricao"":""Falta de energia 11071""}")
+        Dim numero = CInt(api.Executar("SELECT Num_ocob FROM OcorrenciasObra WHERE Descricao_ocob = 'Falta de energia 11071'"))
+
+        api.Postar("DiarioObra/AtualizarOcorrenciaObra", "{""num_oco"":" & numero & ",""descricao"":""Falta de agua 11071""}")
+        Assert.Equal("Falta de agua 11071", CStr(api.Executar($"SELECT Descricao_ocob FROM OcorrenciasObra WHERE Num_ocob = {numero}")))
+
+        api.Postar("DiarioObra/ExcluirOcorrenciaObra", "{""numero_oco"":" & numero & "}")
+        Assert.Equal(0, CInt(api.Executar($"SELECT COUNT(*) FROM OcorrenciasObra WHERE Num_ocob = {numero}")))
+    End Sub
+
+    ''' <summary>Occurrences put in a diary with their reasons; one is taken out by itself, then the rest at once.</summary>
+    <Fact>
+    Public Sub OcorrenciasDoDiarioIncluidasEExcluidas()
+        Dim ocorrencia = Function(numero As Integer) "{""numero_diario"":11072,""numero_oco"":" & numero & "}"
+        For Each numero In {1, 2}
+            api.Postar("DiarioObra/GravarOcorrenciaDiarioObra", "{""numero_diario"":11072,""numero_oco"":" & numero & ",""motivo"":""Motivo " & numero & """}")
+        Next
+        Assert.Equal("Motivo 2", CStr(api.Executar("SELECT Motivo_odo FROM OcorrenciaDiarioObra WHERE NumDiario_odo = 11072 AND NumOco_odo = 2")))
+
+        api.Postar("DiarioObra/ExcluirOcorrenciaDiarioObra", ocorrencia(2))
+        Assert.Equal(1, CInt(api.Executar("SELECT SUM(NumOco_odo) FROM OcorrenciaDiarioObra WHERE NumDiario_odo = 11072")))
+
+        api.Postar("DiarioObra/ExcluirTodasOcorrenciasDiario", "{""numero_diario"":11072}")
+        Assert.Equal(0, CInt(api.Executar("SELECT COUNT(*) FROM OcorrenciaDiarioObra WHERE NumDiario_odo = 11072")))
+    End Sub
 End Class
