@@ -38,4 +38,26 @@ Public Class CaixaObraTests
         Dim grupos = JArray.Parse(api.Postar("CaixaObra/ConsultarSolicitacaoCaixaObraAgrupada", "{""EmpObra"":""1201|CX2"",""DtVencimento"":""2024-05-10"",""usuarioAprovacao"":""ROOT""}"))
         Assert.Equal({"380 2"}, grupos.Select(Function(g) $"{g.Value(Of Double)("valor")} {g("quantidade")}"))
     End Sub
+
+    ''' <summary>A work cash entry with no financial link is deleted; one tied to a bank account stays, with the reason answered.</summary>
+    <Fact>
+    Public Sub LancamentoSemVinculoFinanceiroEExcluido()
+        api.Executar("INSERT INTO Empresas (Codigo_emp, Desc_emp) VALUES (11090, 'Onze mil')")
+        api.Executar("INSERT INTO Obras (Empresa_obr, Cod_obr, Descr_obr) VALUES (11090, 'CX11', 'Galpao')")
+        api.Executar("INSERT INTO Pessoas (Cod_pes, Nome_pes) VALUES (11090, 'Fornecedor')")
+        api.Executar("INSERT INTO InsumosGeral (Cod_ins, Descr_ins) VALUES ('CX11090', 'Cimento')")
+        For Each preco In {50, 70}
+            api.Postar("CaixaObra/GravarLancamentoCaixaObra", "{""CodigoPessoa"":11090,""CodigoEmpresa"":11090,""CodigoObra"":""CX11"",""CodigoInsumo"":""CX11090"",""Usuario"":""ROOT""," &
+                """Tipo"":""D"",""Quantidade"":1,""Preco"":" & preco & ",""DataPagamento"":""2024-03-10""}")
+        Next
+        Dim numero = Function(preco As Integer) CInt(api.Executar($"SELECT Num_Cx FROM CaixaObra WHERE Empresa_Cx = 11090 AND Preco_Cx = {preco}"))
+        Dim vinculado = numero(70)
+        api.Executar($"UPDATE CaixaObra SET Banco_Cx = 1 WHERE Num_Cx = {vinculado}")
+
+        Dim excluir = Function(caixa As Integer) JObject.Parse(api.Postar("CaixaObra/DeletarLancamentoCaixaObra", "{""NumeroCaixa"":" & caixa & ",""Usuario"":""ROOT""}"))
+        Assert.True(excluir(numero(50)).Value(Of Boolean)("Sucesso"))
+        Assert.Contains("controle financeiro", excluir(vinculado).Value(Of String)("Mensagem"))
+
+        Assert.Equal(vinculado, CInt(api.Executar("SELECT Num_Cx FROM CaixaObra WHERE Empresa_Cx = 11090")))
+    End Sub
 End Class
