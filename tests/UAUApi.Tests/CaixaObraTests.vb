@@ -60,4 +60,13 @@ Public Class CaixaObraTests
 
         Assert.Equal(vinculado, CInt(api.Executar("SELECT Num_Cx FROM CaixaObra WHERE Empresa_Cx = 11090")))
     End Sub
+
+    ''' <summary>Approving a cash request records an approval (status 0) by the user, whose number is answered.</summary>
+    <Fact>
+    Public Sub AprovacaoDaSolicitacaoGravadaComSeuNumero()
+        Dim resposta = JObject.Parse(api.Postar("CaixaObra/AprovarSolicitacao", "{""Empresa"":11091,""Obra"":""CX12"",""NumeroProcesso"":3,""NumeroSolicitacao"":11091,""UsuarioAprovacao"":""ANA""}"))
+
+        Assert.True(resposta.Value(Of Boolean)("Sucesso"))
+        Assert.Equal("ANA 0 3", CStr(api.Executar($"SELECT Usuario_ApCx + ' ' + CAST(Status_ApCx AS VARCHAR) + ' ' + CAST(NumProc_ApCx AS VARCHAR) FROM AprovacaoCaixaObra WHERE Num_ApCx = {resposta.Value(Of Integer)("Mensagem")} AND Num_SolCx = 11091")))
+    End Sub
 End Class
