@@ -37,4 +37,18 @@ Public Class ProcessoPagamentoTests
         Assert.Equal("ANA", api.Executar("SELECT Quem_apv FROM AprovEmissao WHERE Empresa_apv = 3003 AND Obra_apv = '3003' AND NumProc_apv = 1 AND NumParc_apv = 1"))
         Assert.Equal(1, CInt(api.Executar("SELECT ConfEmissao_Proc FROM Parc_Proc WHERE Empresa_proc = 3003 AND NumParc_Proc = 1")))
     End Sub
+
+    ''' <summary>An installment's payment remark is changed, and the process's department is moved to another.</summary>
+    <Fact>
+    Public Sub ObservacaoDaParcelaEDepartamentoDoProcessoAlterados()
+        api.Permitir("FIANALISE")
+        api.Executar("INSERT INTO Parc_Proc (Empresa_proc, Obra_Proc, Num_Proc, NumParc_Proc, ObsPag_Proc) VALUES (11100, 'P1110', 1, 1, 'Antiga'), (11100, 'P1110', 1, 2, 'Outra')")
+        api.Executar("INSERT INTO DadosProcParam (Empresa_ProcPar, Obra_ProcPar, NumProc_ProcPar, CodDepartamento_ProcPar) VALUES (11100, 'P1110', 1, 'D1')")
+
+        Assert.Equal("true", api.Postar("ProcessoPagamento/AlterarProcessoPagamentoObservacao", "{""codigo_empresa"":11100,""codigo_obra"":""P1110"",""numero_processo"":1,""numero_parcela"":1,""observacao"":""Pagar na entrega""}"))
+        Assert.Equal("Outra|Pagar na entrega", api.Executar("SELECT MIN(ObsPag_Proc) + '|' + MAX(ObsPag_Proc) FROM Parc_Proc WHERE Empresa_proc = 11100"))
+
+        Assert.Equal("true", api.Postar("ProcessoPagamento/AlterarProcessoPagamentoDepartamento", "{""codigo_empresa"":11100,""codigo_obra"":""P1110"",""numero_processo"":1,""codigo_departamento"":""D2""}"))
+        Assert.Equal("D2", api.Executar("SELECT CodDepartamento_ProcPar FROM DadosProcParam WHERE Empresa_ProcPar = 11100"))
+    End Sub
 End Class
