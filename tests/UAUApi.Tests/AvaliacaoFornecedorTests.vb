@@ -45,4 +45,20 @@ Public Class AvaliacaoFornecedorTests
         Assert.Equal("AVALFOR 1-11112-11112", api.Executar("SELECT MAX(Identificador_Quest) FROM Questionario WHERE Identificador_Quest LIKE 'AVALFOR %-11112-%'"))
         Assert.Equal("AVALFOR 1-11112-11112", api.Executar("SELECT MAX(IdentQuest_Resp) FROM RespostasQuest WHERE IdentQuest_Resp LIKE 'AVALFOR %-11112-%'"))
     End Sub
+
+    ''' <summary>An evaluation sent without a questionnaire is saved under the company's next number as a questionnaire evaluation (2) from price evaluation (3).</summary>
+    <Fact>
+    Public Sub AvaliacaoInseridaComOProximoNumero()
+        api.Permitir("SQAVALIACFORNEC")
+        api.Executar("INSERT INTO AvalFornecedor (Num_AvalFor, CodPes_AvalFor, Emp_AvalFor) VALUES (2, 11114, 11114)")
+        Dim colunas = {"Num_AvalFor:System.Int32:0", "CodPes_AvalFor:System.Int32:11115", "Doc_AvalFor:System.String:""NF 11115""", "Obs_AvalFor:System.String:""Entrega no prazo""",
+            "Resp_AvalFor:System.String:""ANA""", "CodResp_AvalFor:System.Int32:1", "Emp_AvalFor:System.Int32:11114", "CodObr_AvalFor:System.String:""""",
+            "Anexos_AvalFor:System.Int32:0", "Origem_AvalFor:System.String:""COTACAO 1""", "ProcCont_AvalFor:System.Int32:-1", "novoRegistro:System.Boolean:true"}.
+            Select(Function(c) c.Split(":"c))
+        Dim tabela = "[{" & String.Join(",", colunas.Select(Function(c) $"""{c(0)}"":""{c(1)}""")) & "},{" & String.Join(",", colunas.Select(Function(c) $"""{c(0)}"":{c(2)}")) & "}]"
+
+        Assert.Equal("true", api.Postar("AvaliacaoFornecedor/InserirAvaliacaoFornecedor", Newtonsoft.Json.JsonConvert.SerializeObject(New With {.dadosaval_forn_json = tabela})))
+
+        Assert.Equal("NF 11115 2 3", api.Executar("SELECT Doc_AvalFor + ' ' + CAST(TipoAval_AvalFor AS VARCHAR) + ' ' + CAST(LocalOrigem_AvalFor AS VARCHAR) FROM AvalFornecedor WHERE Emp_AvalFor = 11114 AND CodPes_AvalFor = 11115 AND Num_AvalFor = 3"))
+    End Sub
 End Class
