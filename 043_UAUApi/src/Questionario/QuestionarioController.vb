@@ -313,7 +313,7 @@ Namespace Questionario
                 repRespostas = gerQuestionario.ConsultarRespostasPorQuestionario(request.num_form, request.identificador)
                 Global.Talledex.UAU.DAL.UAUADODBUtil.PreencherComRecordset(dt, repRespostas.DefaultView)
                 For Each dr As DataRow In dt.Rows
-                    repRespostas.Delete(dr("IdentQuest_Resp"), dr("Num_Resp"), dr("NumForm_Resp"), dr("NumPergForm_Resp"), dr("NumValResp_Resp"))
+                    repRespostas.Delete(dr("IdentQuest_Resp"), dr("NumForm_Resp"), dr("NumPergForm_Resp"), dr("NumValResp_Resp"), dr("Num_Resp"))
                 Next
 
                 Return Me.Ok(Of Boolean)(True)
