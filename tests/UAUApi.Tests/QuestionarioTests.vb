@@ -27,4 +27,29 @@ Public Class QuestionarioTests
         Assert.Equal(1, CInt(api.Executar("SELECT COUNT(*) FROM RespostasQuest WHERE IdentQuest_Resp = 'Q3001'")))
         Assert.Equal(2D, CDec(api.Executar("SELECT Peso_Resp FROM RespostasQuest WHERE IdentQuest_Resp = 'Q3001' AND NumValResp_Resp = 1")))
     End Sub
+
+    ''' <summary>Removing a questionnaire's answers deletes all of them and leaves those of another questionnaire.</summary>
+    <Fact>
+    Public Sub RespostasDoQuestionarioRemovidas()
+        api.Executar("INSERT INTO RespostasQuest (NumPergForm_Resp, NumForm_Resp, IdentQuest_Resp, NumValResp_Resp, Num_Resp) VALUES " &
+            "(1, 11120, 'Q11120', 1, 1), (2, 11120, 'Q11120', 1, 2), (1, 11120, 'Q11121', 1, 3)")
+
+        Assert.Equal("true", api.Postar("Questionario/RemoverRespostasUau", "{""num_form"":11120,""identificador"":""Q11120""}"))
+
+        Assert.Equal("Q11121", api.Executar("SELECT MAX(IdentQuest_Resp) FROM RespostasQuest WHERE NumForm_Resp = 11120"))
+        Assert.Equal(1, CInt(api.Executar("SELECT COUNT(*) FROM RespostasQuest WHERE NumForm_Resp = 11120")))
+    End Sub
+
+    ''' <summary>Deleting a questionnaire, named by its constant, key and company, deletes it with its answers.</summary>
+    <Fact>
+    Public Sub QuestionarioExcluidoComSuasRespostas()
+        api.Executar("INSERT INTO Questionario (NumForm_Quest, Identificador_Quest) VALUES (11122, 'VISTORIA 7-11122'), (11122, 'VISTORIA 8-11122')")
+        api.Executar("INSERT INTO RespostasQuest (NumPergForm_Resp, NumForm_Resp, IdentQuest_Resp, NumValResp_Resp, Num_Resp) VALUES (1, 11122, 'VISTORIA 7-11122', 1, 1), (1, 11122, 'VISTORIA 8-11122', 1, 2)")
+
+        api.Postar("Questionario/ExcluirQuestionario", "{""num_form"":11122,""chave_coment"":""7"",""constante_coment"":""VISTORIA"",""empresa_coment"":11122}")
+
+        Assert.Equal("VISTORIA 8-11122", api.Executar("SELECT MAX(Identificador_Quest) FROM Questionario WHERE NumForm_Quest = 11122"))
+        Assert.Equal("VISTORIA 8-11122", api.Executar("SELECT MAX(IdentQuest_Resp) FROM RespostasQuest WHERE NumForm_Resp = 11122"))
+        Assert.Equal(1, CInt(api.Executar("SELECT COUNT(*) FROM Questionario WHERE NumForm_Quest = 11122")))
+    End Sub
 End Class
