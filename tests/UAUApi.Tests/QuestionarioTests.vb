@@ -52,4 +52,17 @@ Public Class QuestionarioTests
         Assert.Equal("VISTORIA 8-11122", api.Executar("SELECT MAX(IdentQuest_Resp) FROM RespostasQuest WHERE NumForm_Resp = 11122"))
         Assert.Equal(1, CInt(api.Executar("SELECT COUNT(*) FROM Questionario WHERE NumForm_Quest = 11122")))
     End Sub
+
+    ''' <summary>Pocket questionnaires sent back as imported are stored with their remark and the importing login.</summary>
+    <Fact>
+    Public Sub QuestionarioPocketAtualizadoNaImportacao()
+        api.Executar("INSERT INTO QuestionarioPocket (NumForm_qtp, Identificador_qtp, UsrCad_qtp, DataCad_qtp, Obs_qtp) VALUES (11123, 'P11123', 'ANA', '2024-03-01', 'Coletado')")
+        Dim tabela = "[{""QuestionarioImportado"":[{""NumForm_qtp"":""System.Int16"",""Identificador_qtp"":""System.String"",""UsrCad_qtp"":""System.String""," &
+            """DataCad_qtp"":""System.DateTime"",""Obs_qtp"":""System.String""},{""NumForm_qtp"":11123,""Identificador_qtp"":""P11123"",""UsrCad_qtp"":""ANA""," &
+            """DataCad_qtp"":""2024-03-01T00:00:00"",""Obs_qtp"":""Importado""}]}]"
+
+        Assert.Equal("true", api.Postar("Questionario/AtualizarDadosQuestionarioPocket", Newtonsoft.Json.JsonConvert.SerializeObject(New With {.ds_json = tabela, .login = "BIA"})))
+
+        Assert.Equal("Importado BIA", api.Executar("SELECT Obs_qtp + ' ' + UsrResp_qtp FROM QuestionarioPocket WHERE NumForm_qtp = 11123 AND Identificador_qtp = 'P11123'"))
+    End Sub
 End Class
