@@ -1,5 +1,6 @@
 Imports System.IO
 Imports System.Text
+Imports Newtonsoft.Json.Linq
 
 <Collection("Api")>
 Public Class AnexoTests
@@ -33,5 +34,17 @@ Public Class AnexoTests
         Finally
             Directory.Delete(pasta, True)
         End Try
+    End Sub
+
+    ''' <summary>Deleting the attachments of a key removes its linked files and answers how many were found and deleted.</summary>
+    <Fact>
+    Public Sub AnexosDaChaveExcluidos()
+        api.Executar("INSERT INTO ArquivoVinculado (Identificador_arq, Empresa_arq, Caminho_arq, Origem_arq) VALUES ('PESSOAS 11130', 0, '\a11130.txt', 1), ('PESSOAS 11130', 0, '\b11130.txt', 1), ('PESSOAS 11131', 0, '\c11131.txt', 1)")
+
+        Dim resposta = JObject.Parse(api.Postar("Anexo/ExcluirAnexos", "{""identificador"":""PESSOAS 11130"",""origem"":1}"))
+
+        Assert.Equal("success 2 2", $"{resposta("status")} {resposta("encontrados")} {resposta("excluidos")}")
+        Assert.Equal(0, CInt(api.Executar("SELECT COUNT(*) FROM ArquivoVinculado WHERE Identificador_arq = 'PESSOAS 11130'")))
+        Assert.Equal(1, CInt(api.Executar("SELECT COUNT(*) FROM ArquivoVinculado WHERE Identificador_arq = 'PESSOAS 11131'")))
     End Sub
 End Class
