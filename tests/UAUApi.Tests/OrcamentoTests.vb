@@ -102,4 +102,38 @@ Public Class OrcamentoTests
         Assert.Equal(0, CInt(api.Executar("SELECT COUNT(*) FROM EstruturaOrca WHERE Obra_eo = 'O1107' AND Sequencia_eo = '1.2'")))
         Assert.Equal("4 12", CStr(nivel()))
     End Sub
+
+    ''' <summary>
+    ''' An input put into a budget's composition is added to it; another gets the price it is altered to, and deleting that one
+    ''' takes it out of the budget's composition.
+    ''' </summary>
+    <Fact>
+    Public Sub InsumosDaComposicaoDoOrcamentoIncluidoAlteradoEExcluido()
+        api.Permitir("OBORCOBR")
+        For Each comando In {
+            "INSERT INTO Empresas (Codigo_emp, Desc_emp) VALUES (11062, 'Onze mil')",
+            "INSERT INTO Obras (Empresa_obr, Cod_obr, Descr_obr, Status_obr) VALUES (11062, 'O1108', 'Torre', 0)",
+            "INSERT INTO Orcamento (Empresa_orc, Obra_orc, Cod_orc, Desc_orc) VALUES (11062, 'O1108', 1, 'Torre')",
+            "INSERT INTO Composicoes (Cod_comp, Descr_comp, Unid_comp, Prod_comp, Custo_comp, CivilPes_comp, AtInat_comp) VALUES ('C11062', 'Alvenaria', 'm2', 1, 'D', 0, 0)",
+            "INSERT INTO InsumosGeral (Cod_ins, Descr_ins, Unid_ins, Preco_ins, Tipo_ins, Encargo_ins, AtInat_ins) VALUES ('I11062', 'Tijolo', 'un', 0.5, 3, 0, 0)",
+            "INSERT INTO InsumosGeral (Cod_ins, Descr_ins, Unid_ins, Preco_ins, Tipo_ins, Encargo_ins, AtInat_ins) VALUES ('I11063', 'Argamassa', 'kg', 0.3, 3, 0, 0)",
+            "INSERT INTO UnidInsumoGeral (CodIns_UnIns, CodUn_UnIns, Padrao_UnIns) VALUES ('I11062', 'un', 1), ('I11063', 'kg', 1)",
+            "INSERT INTO CompInsGeral (Comp_cins, Ins_cins, Coef_cins, Tins_cins) VALUES ('C11062', 'I11062', 25, 0)"}
+            api.Executar(comando)
+        Next
+        api.Postar("Orcamento/InserirServicoOrcamento", JsonConvert.SerializeObject(New With {.ServicosOrcamento = {New With {
+            .empresa = 11062, .obra = "O1108", .numOrcamento = 1, .item = "01", .servico = "C11062", .quantidade = 10, .usuario = "API"}}}))
+        Dim insumo = Function(codigo As String, preco As Double) New With {.empresa = 11062, .obra = "O1108", .orcamento = 1, .composicao = "C11062",
+            .insumo = codigo, .usuario = "API", .quantidade = 25, .preco = preco, .tipoInsumo = 0, .encargo = 0}
+
+        api.Postar("Orcamento/InserirInsumoOrcamento", JsonConvert.SerializeObject(New With {.InsumosOrcamento = {insumo("I11063", 0.3)}}))
+        Assert.Equal(1, CInt(api.Executar("SELECT COUNT(*) FROM CInsOrca WHERE Empresa_cio = 11062 AND Comp_cio = 'C11062' AND Ins_cio = 'I11063'")))
+
+        api.Postar("Orcamento/AlterarInsumoOrcamento", JsonConvert.SerializeObject(insumo("I11062", 0.8)))
+        Assert.Equal(0.8D, CDec(api.Executar("SELECT Preco_cio FROM CInsOrca WHERE Empresa_cio = 11062 AND Comp_cio = 'C11062' AND Ins_cio = 'I11062'")))
+
+        api.Postar("Orcamento/ExcluirInsumoOrcamento", JsonConvert.SerializeObject(insumo("I11062", 0.8)))
+        Assert.Equal("I11063", api.Executar("SELECT MAX(Ins_cio) FROM CInsOrca WHERE Empresa_cio = 11062 AND Comp_cio = 'C11062'"))
+        Assert.Equal(1, CInt(api.Executar("SELECT COUNT(*) FROM CInsOrca WHERE Empresa_cio = 11062 AND Comp_cio = 'C11062'")))
+    End Sub
 End Class
