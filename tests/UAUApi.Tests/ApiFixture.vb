@@ -43,7 +43,7 @@ Public Class ApiFixture
 
         Dim porta = PortaLivre()
         servidor = Iniciar(Path.Combine(raiz, "stubs", "WebHost", "bin", "Release", "UauWebHost.exe"),
-            $"--address 127.0.0.1 --port {porta} --root ""{Site}""")
+            $"--address 127.0.0.1 --port {porta} --root ""{Site}""", pasta)
         Cliente = New HttpClient() With {.BaseAddress = New Uri($"http://127.0.0.1:{porta}/"), .Timeout = TimeSpan.FromMinutes(2)}
         Aguardar(porta, "the web host")
     End Sub
@@ -83,9 +83,15 @@ Public Class ApiFixture
         Return porta
     End Function
 
-    Private Shared Function Iniciar(programa As String, argumentos As String) As Process
-        Dim processo = Process.Start(New ProcessStartInfo("mono", $"""{programa}"" {argumentos}") With {
-            .UseShellExecute = False, .RedirectStandardOutput = True, .RedirectStandardError = True})
+    ''' <summary>
+    ''' With a temporary folder, the program keeps its temporary files there (the web host's shadow copy of the site's bin
+    ''' is some 125 MB a run), so they go when the folder is deleted.
+    ''' </summary>
+    Private Shared Function Iniciar(programa As String, argumentos As String, Optional temporaria As String = Nothing) As Process
+        Dim info As New ProcessStartInfo("mono", $"""{programa}"" {argumentos}") With {
+            .UseShellExecute = False, .RedirectStandardOutput = True, .RedirectStandardError = True}
+        If temporaria IsNot Nothing Then info.EnvironmentVariables("TMPDIR") = temporaria
+        Dim processo = Process.Start(info)
         processo.BeginOutputReadLine()
         processo.BeginErrorReadLine()
         Return processo
