@@ -1,4 +1,5 @@
 Imports Newtonsoft.Json
+Imports Newtonsoft.Json.Linq
 
 <Collection("Api")>
 Public Class QuestionarioTests
@@ -64,5 +65,23 @@ Public Class QuestionarioTests
         Assert.Equal("true", api.Postar("Questionario/AtualizarDadosQuestionarioPocket", Newtonsoft.Json.JsonConvert.SerializeObject(New With {.ds_json = tabela, .login = "BIA"})))
 
         Assert.Equal("Importado BIA", api.Executar("SELECT Obs_qtp + ' ' + UsrResp_qtp FROM QuestionarioPocket WHERE NumForm_qtp = 11123 AND Identificador_qtp = 'P11123'"))
+    End Sub
+
+    ''' <summary>A questionnaire sent from the mobile app is saved new with its user and each answer with its weight.</summary>
+    <Fact>
+    Public Sub QuestionarioDoAplicativoGravadoComSuasRespostas()
+        api.Executar("INSERT INTO Formulario (Num_Form, Descr_Form, AtInat_form, RespObrigat_Form, Anexos_Form) VALUES (11124, 'Vistoria', 0, 0, 0)")
+        api.Executar("INSERT INTO PergFormulario (Num_PergForm, NumForm_PergForm, Descr_PergForm, TipoResp_PergForm, TipoObjeto_PergForm, NumColunas_PergForm, Ordem_PergForm) VALUES (1, 11124, 'Limpeza', 0, 0, 1, 1)")
+        api.Executar("INSERT INTO ValoresResp (Num_ValResp, NumForm_ValResp, NumPerg_ValResp, Resp_ValResp, ComObs_ValResp, Ordem_ValResp, ObsObrigatorio_ValResp, Peso_ValResp, Anexos_ValResp) VALUES (1, 11124, 1, 'Boa', 0, 1, 0, 2, 0)")
+        Dim questionario = JsonConvert.SerializeObject(New With {.Identificador = "Q11124", .NumeroFormulario = 11124, .DataAplicacao = "2024-05-02", .Usuario = "ANA",
+            .Formulario = New With {.NumeroFormulario = 11124, .Perguntas = {New With {.CodigoFormulario = 11124, .NumeroPergunta = 1, .Pergunta = "Limpeza",
+                .TipoResposta = 0, .TipoObjeto = 0, .NumeroColunas = 1, .OrdemPergunta = 1, .Respostas = {New With {.CodigoFormulario = 11124, .NumeroPergunta = 1,
+                    .Identificador = "Q11124", .NumeroValorResposta = 1, .NumeroResposta = 1, .PesoResposta = 2}}}}}})
+
+        Dim resposta = JObject.Parse(api.Postar("Questionario/GravarQuestionarioMOB", JsonConvert.SerializeObject(New With {.Questionario = questionario, .Empresa = 0, .SeNovoQuestionario = True})))
+
+        Assert.True(resposta.Value(Of Boolean)("Sucesso"), resposta.ToString())
+        Assert.Equal("ANA", api.Executar("SELECT UsrCad_Quest FROM Questionario WHERE Identificador_Quest = 'Q11124' AND NumForm_Quest = 11124"))
+        Assert.Equal(2D, CDec(api.Executar("SELECT Peso_Resp FROM RespostasQuest WHERE IdentQuest_Resp = 'Q11124' AND NumValResp_Resp = 1")))
     End Sub
 End Class
