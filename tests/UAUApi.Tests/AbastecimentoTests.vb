@@ -34,4 +34,18 @@ Public Class AbastecimentoTests
 
         Assert.Equal(2, CInt(api.Executar("SELECT SUM(NumSeq_Abas) FROM Abastecimento WHERE NumPatEqu_Abas = 11000")))
     End Sub
+
+    ''' <summary>An equipment's next starting odometer is its last fill-up's final one, and the fuel types it was filled with are told apart.</summary>
+    <Fact>
+    Public Sub ProximoHodometroECombustivelUsadoVemDosAbastecimentos()
+        api.Executar("INSERT INTO Pessoas (Cod_pes, Nome_pes) VALUES (11001, 'Operador'), (11002, 'Posto')")
+        api.Executar("INSERT INTO Patrimonio (Num_Pat, Empresa_Pat, Obra_Pat) VALUES (11001, 11, 'AB11')")
+        api.Executar("INSERT INTO Equipamento (NumPat_Equ, TipoControle_Equ) VALUES (11001, 0)")
+        api.Executar("INSERT INTO Abastecimento (NumPatEqu_Abas, NumSeq_Abas, HodometroFinal_Abas, CodTComb_Abas, CodOperador_Abas, CodForn_Abas) VALUES " &
+            "(11001, 1, 120, 'D1101', 11001, 11002), (11001, 2, 300, 'D1101', 11001, 11002)")
+
+        Assert.Equal(300.0, Double.Parse(api.Postar("Abastecimento/RetornarProximoHodometroInicial", "{""codigo_equipamento"":11001}"), Globalization.CultureInfo.InvariantCulture))
+        Assert.Equal("true", api.Postar("Abastecimento/TipoCombustivelUtilizadoAbastecimento", "{""codigo_equipamento"":11001,""codigotipo_comb"":""D1101""}"))
+        Assert.Equal("false", api.Postar("Abastecimento/TipoCombustivelUtilizadoAbastecimento", "{""codigo_equipamento"":11001,""codigotipo_comb"":""G1101""}"))
+    End Sub
 End Class
