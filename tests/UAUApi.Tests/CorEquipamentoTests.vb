@@ -28,4 +28,12 @@ Public Class CorEquipamentoTests
 
         Assert.Equal(0, CInt(api.Executar("SELECT COUNT(*) FROM CorEquipamento WHERE Codigo_CorEqu = 11000")))
     End Sub
+
+    ''' <summary>The next colour code is the one after the highest stored.</summary>
+    <Fact>
+    Public Sub ProximoCodigoSegueOMaior()
+        api.Executar("INSERT INTO CorEquipamento (Codigo_CorEqu, DescCor_CorEqu) VALUES (11010, 'Cinza')")
+
+        Assert.Equal(CInt(api.Executar("SELECT MAX(Codigo_CorEqu) FROM CorEquipamento")) + 1, CInt(api.Postar("CorEquipamento/RetornaProximoCodigo", "{}")))
+    End Sub
 End Class
