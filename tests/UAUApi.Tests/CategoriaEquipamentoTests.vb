@@ -28,4 +28,12 @@ Public Class CategoriaEquipamentoTests
 
         Assert.Equal(0, CInt(api.Executar("SELECT COUNT(*) FROM CategoriaEquipamento WHERE Codigo_CatEqu = 11000")))
     End Sub
+
+    ''' <summary>The next category code is the one after the highest stored.</summary>
+    <Fact>
+    Public Sub ProximoCodigoSegueOMaior()
+        api.Executar("INSERT INTO CategoriaEquipamento (Codigo_CatEqu, DescCategoria_CatEqu) VALUES (11010, 'Medios')")
+
+        Assert.Equal(CInt(api.Executar("SELECT MAX(Codigo_CatEqu) FROM CategoriaEquipamento")) + 1, CInt(api.Postar("CategoriaEquipamento/RetornaProximoCodigo", "{}")))
+    End Sub
 End Class
