@@ -20,4 +20,17 @@ Public Class LocalidadeTests
         Assert.Equal({"80908090 Rua 8090 / Centro 8090 / Cidade 8090 / GO"},
             locais.Select(Function(l) $"{l("CEP")} {l("DescricaoLogradouro")} / {l("Bairro")} / {l("Cidade")} / {l("UF")}"))
     End Sub
+
+    ''' <summary>Without a postcode, streets are searched by name within the city named, inactive ones included.</summary>
+    <Fact>
+    Public Sub SemCepBuscaOLogradouroPeloNomeNaCidade()
+        api.Executar("INSERT INTO Cidades (Num_cid, Desc_cid, DescUF_cid) VALUES (11230, 'Cidade 11230', 'GO'), (11231, 'Vila 11230', 'GO')")
+        api.Executar("INSERT INTO Bairro (Num_brr, NumCid_brr, Desc_brr) VALUES (11230, 11230, 'Centro 11230'), (11231, 11231, 'Centro 11231')")
+        api.Executar("INSERT INTO Logradouro (Num_logr, Desc_Logr, CEP_Logr, AtInat_logr) VALUES (11230, 'Avenida 11230 Norte', '11230000', 0), (11231, 'Avenida 11230 Sul', '11230001', 1), (11232, 'Avenida 11230 Leste', '11231000', 0)")
+        api.Executar("INSERT INTO LogBairro (NumBrr_logBrr, NumLogr_logBrr) VALUES (11230, 11230), (11230, 11231), (11231, 11232)")
+
+        Dim linhas = JArray.Parse(api.Postar("Localidade/ConsultarCEP", "{""cep"":"""",""logr"":""Avenida 11230%"",""bairro"":"""",""cidade"":""Cidade 11230"",""estado"":""""}"))(0)("Bairro").Skip(1)
+
+        Assert.Equal({"11230000 Centro 11230", "11230001 Centro 11230"}, linhas.Select(Function(l) $"{l("CEP_Logr")} {l("Desc_brr")}").OrderBy(Function(l) l))
+    End Sub
 End Class
