@@ -45,4 +45,15 @@ Public Class EquipamentoTests
         Assert.Equal("", vinculos())
         Assert.Equal(0, CInt(api.Executar("SELECT COUNT(*) FROM Equipamento WHERE NumPat_Equ = 11030")))
     End Sub
+
+    ''' <summary>An equipment's fuel types come with their descriptions, and not another equipment's.</summary>
+    <Fact>
+    Public Sub CombustiveisDoEquipamentoComSuasDescricoes()
+        api.Executar("INSERT INTO TipoCombustivel (Codigo_TComb, Descricao_TComb) VALUES ('E1124', 'Etanol 11240'), ('G1124', 'Gasolina 11240')")
+        api.Executar("INSERT INTO CombEquipamento (NumPatEqu_Cequ, CodTComb_Cequ) VALUES (11240, 'E1124'), (11240, 'G1124'), (11241, 'G1124')")
+
+        Dim linhas = Newtonsoft.Json.Linq.JArray.Parse(api.Postar("Equipamento/ConsultarTipoCombustivelPorCodigoEquipamento", "{""codigo_equipamento"":11240,""relacionartipo_combustivel"":true}"))(0)("CombEquipamento").Skip(1)
+
+        Assert.Equal({"E1124 Etanol 11240", "G1124 Gasolina 11240"}, linhas.Select(Function(l) $"{l("CodTComb_Cequ")} {l("Descricao_TComb")}").OrderBy(Function(l) l))
+    End Sub
 End Class
