@@ -32,4 +32,14 @@ Public Class TipoCombustivelTests
         Assert.Equal(0, CInt(api.Executar("SELECT COUNT(*) FROM TipoCombustivel WHERE Codigo_TComb = 'C1100'")))
         Assert.Equal(1, CInt(api.Executar("SELECT COUNT(*) FROM TipoCombustivel WHERE Codigo_TComb = 'C1101'")))
     End Sub
+
+    ''' <summary>Fuel types are found by any part of their description, in code order.</summary>
+    <Fact>
+    Public Sub TiposPelaParteDaDescricaoEmOrdemDeCodigo()
+        api.Executar("INSERT INTO TipoCombustivel (Codigo_TComb, Descricao_TComb) VALUES ('K1126', 'Diesel S10 11260'), ('K1125', 'Diesel S500 11260'), ('K1127', 'Gasolina 11260')")
+
+        Dim linhas = Newtonsoft.Json.Linq.JArray.Parse(api.Postar("TipoCombustivel/ConsultarTiposCombustiveisPorDescricao", "{""descricao"":""Diesel S""}"))(0)("TipoCombustivel").Skip(1)
+
+        Assert.Equal({"K1125", "K1126"}, linhas.Select(Function(l) CStr(l("Codigo_TComb"))).Where(Function(c) c.StartsWith("K112")))
+    End Sub
 End Class
