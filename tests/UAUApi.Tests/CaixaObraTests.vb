@@ -69,4 +69,22 @@ Public Class CaixaObraTests
         Assert.True(resposta.Value(Of Boolean)("Sucesso"))
         Assert.Equal("ANA 0 3", CStr(api.Executar($"SELECT Usuario_ApCx + ' ' + CAST(Status_ApCx AS VARCHAR) + ' ' + CAST(NumProc_ApCx AS VARCHAR) FROM AprovacaoCaixaObra WHERE Num_ApCx = {resposta.Value(Of Integer)("Mensagem")} AND Num_SolCx = 11091")))
     End Sub
+
+    ''' <summary>Refusing a cash request records a refusal (status 1) by the user, and the entry tied to the request is let go of it.</summary>
+    <Fact>
+    Public Sub RecusaDaSolicitacaoGravadaESoltaOLancamento()
+        api.Executar("INSERT INTO Empresas (Codigo_emp, Desc_emp) VALUES (11093, 'Onze mil')")
+        api.Executar("INSERT INTO Obras (Empresa_obr, Cod_obr, Descr_obr) VALUES (11093, 'CX13', 'Galpao')")
+        api.Executar("INSERT INTO Pessoas (Cod_pes, Nome_pes) VALUES (11093, 'Fornecedor')")
+        api.Executar("INSERT INTO InsumosGeral (Cod_ins, Descr_ins) VALUES ('CX11093', 'Cimento')")
+        api.Postar("CaixaObra/GravarLancamentoCaixaObra", "{""CodigoPessoa"":11093,""CodigoEmpresa"":11093,""CodigoObra"":""CX13"",""CodigoInsumo"":""CX11093"",""Usuario"":""ROOT""," &
+            """Tipo"":""D"",""Quantidade"":1,""Preco"":40,""DataPagamento"":""2024-03-10""}")
+        api.Executar("UPDATE CaixaObra SET SolReembolso_Cx = 11092 WHERE Empresa_Cx = 11093")
+
+        Dim resposta = JObject.Parse(api.Postar("CaixaObra/RecusarSolicitacao", "{""dadosRecusaSolicitacao"":[{""numSolicitacao"":11092,""usuarioAprovacao"":""BIA""}]}"))
+
+        Assert.True(resposta.Value(Of Boolean)("Sucesso"))
+        Assert.Equal("BIA 1", CStr(api.Executar("SELECT Usuario_ApCx + ' ' + CAST(Status_ApCx AS VARCHAR) FROM AprovacaoCaixaObra WHERE Num_SolCx = 11092")))
+        Assert.Equal(0, CInt(api.Executar("SELECT COUNT(*) FROM CaixaObra WHERE Empresa_Cx = 11093 AND SolReembolso_Cx IS NOT NULL")))
+    End Sub
 End Class
