@@ -63,4 +63,20 @@ Public Class RevisaoProgramadaTests
         Assert.Equal(0, CInt(api.Executar("SELECT COUNT(*) FROM ItensRevisaoProgramada WHERE NumPat_ItensRevProg = 11010")))
         Assert.Equal(1, CInt(api.Executar("SELECT COUNT(*) FROM RevisaoProgramada WHERE NumPat_RevProg = 11010")))
     End Sub
+
+    ''' <summary>A programmed revision has generated its maintenance once its status is past approved (3), not while approved (2).</summary>
+    <Fact>
+    Public Sub ManutencaoGeradaSoAlemDeAprovada()
+        For Each comando In {
+            "INSERT INTO InsumosGeral (Cod_ins, Descr_ins) VALUES ('I11012', 'Oleo')",
+            "INSERT INTO RevisaoGeral (Codigo_RevGer, Descricao_RevGer) VALUES (11012, 'Troca de oleo')",
+            "INSERT INTO Patrimonio (Num_Pat, Empresa_Pat, Obra_Pat, CodIns_Pat, CodPat_Pat, Status_Pat) VALUES (11012, 11, '11012', 'I11012', 'CAM-12', 0)",
+            "INSERT INTO Equipamento (NumPat_Equ, Placa_Equ) VALUES (11012, 'ABC1112')",
+            "INSERT INTO RevisaoProgramada (NumPat_RevProg, CodRevPat_RevProg, Num_RevProg, Programacao_RevProg, Status_RevProg) VALUES (11012, 11012, 1, 0, 3), (11012, 11012, 2, 0, 2)"}
+            api.Executar(comando)
+        Next
+        Dim gerada = Function(numero As Integer) api.Postar("RevisaoProgramada/ManutencaoGerada", "{""numero_revisao"":" & numero & ",""codigo_revisao"":11012,""numero_patrimonio"":11012}")
+
+        Assert.Equal({"true", "false"}, {gerada(1), gerada(2)})
+    End Sub
 End Class
