@@ -84,4 +84,13 @@ Public Class QuestionarioTests
         Assert.Equal("ANA", api.Executar("SELECT UsrCad_Quest FROM Questionario WHERE Identificador_Quest = 'Q11124' AND NumForm_Quest = 11124"))
         Assert.Equal(2D, CDec(api.Executar("SELECT Peso_Resp FROM RespostasQuest WHERE IdentQuest_Resp = 'Q11124' AND NumValResp_Resp = 1")))
     End Sub
+
+    ''' <summary>A questionnaire is told to have answers only when answers of its form and identifier are stored.</summary>
+    <Fact>
+    Public Sub QuestionarioTemRespostasSoComAsDele()
+        api.Executar("INSERT INTO RespostasQuest (NumPergForm_Resp, NumForm_Resp, IdentQuest_Resp, NumValResp_Resp, Num_Resp) VALUES (1, 11125, 'Q11125', 1, 1)")
+        Dim temRespostas = Function(formulario As Integer, identificador As String) api.Postar("Questionario/EncontrarRespostasPorQuestionario", "{""num_form"":" & formulario & ",""identificador"":""" & identificador & """}")
+
+        Assert.Equal({"true", "false", "false"}, {temRespostas(11125, "Q11125"), temRespostas(11125, "Q11126"), temRespostas(11126, "Q11125")})
+    End Sub
 End Class
