@@ -68,4 +68,13 @@ Public Class DiarioObraTests
         api.Postar("DiarioObra/ExcluirTodasOcorrenciasDiario", "{""numero_diario"":11072}")
         Assert.Equal(0, CInt(api.Executar("SELECT COUNT(*) FROM OcorrenciaDiarioObra WHERE NumDiario_odo = 11072")))
     End Sub
+
+    ''' <summary>An occurrence is told to be in a diary only when that diary holds it.</summary>
+    <Fact>
+    Public Sub OcorrenciaEstaNoDiarioSoQuandoEleATem()
+        api.Executar("INSERT INTO OcorrenciaDiarioObra (NumOco_odo, NumDiario_odo, Motivo_odo) VALUES (1, 11073, 'Chuva')")
+        Dim existe = Function(diario As Integer, ocorrencia As Integer) api.Postar("DiarioObra/VerificarExisteOcorrenciaDiario", "{""numero_diario"":" & diario & ",""numero_oco"":" & ocorrencia & "}")
+
+        Assert.Equal({"true", "false", "false"}, {existe(11073, 1), existe(11073, 2), existe(11074, 1)})
+    End Sub
 End Class
