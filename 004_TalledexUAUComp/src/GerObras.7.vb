@@ -168,7 +168,7 @@ Partial Public Class GerObras
                     recordsObras.MoveNext()
                 Loop
 
-                Dim date0 As Date = item.DataInicio
+                Dim date0 As Date = New Date(item.DataInicio.Year, item.DataInicio.Month, 1)
                 ' Each candidate is moved to the 1st of its month so it can match the closed
                 ' months from Volta. A project running from the 1st of one month to the end of the
                 ' third month gives three entries.

@@ -44,4 +44,15 @@ Public Class ObrasTests
 
         Assert.Equal({"2024-01-01", "2024-03-01", "2024-04-01"}, meses.Select(Function(m) CDate(m).ToString("yyyy-MM-dd")))
     End Sub
+
+    ''' <summary>A work that starts mid-month has its last month open too, though the end falls before that month's start day.</summary>
+    <Fact>
+    Public Sub MesesAbertosDaObraIniciadaNoMeioDoMesVaoAteOUltimo()
+        api.Executar("INSERT INTO Empresas (Codigo_emp, Desc_emp) VALUES (11500, 'Onze mil e quinhentos')")
+        api.Executar("INSERT INTO Obras (Empresa_obr, Cod_obr, Descr_obr, DtIni_obr, Dtfim_obr) VALUES (11500, 'OM115', 'Galpao', '2024-01-15', '2024-03-10')")
+
+        Dim meses = JArray.Parse(api.Postar("Obras/ObterMesesAbertosPorEmpresaObra", "{""empresaObra"":""11500|OM115""}"))
+
+        Assert.Equal({"2024-01-01", "2024-02-01", "2024-03-01"}, meses.Select(Function(m) CDate(m).ToString("yyyy-MM-dd")))
+    End Sub
 End Class
