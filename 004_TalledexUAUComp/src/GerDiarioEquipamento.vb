@@ -101,6 +101,7 @@ Public Class GerDiarioEquipamento
 
             If oRet.Sucesso Then
                 oRet = ValidarDadosHodometroInicialAnterior(infoDados, usuarioLogado)
+                If Not oRet.Sucesso Then Return oRet
                 ' This must run while NumSeq_DiaEqu is still 0 for a new entry, so creation
                 ' user and date are stamped instead of alteration user and date.
                 oRet = PreencherGravacaoDados(infoDados, usuarioLogado)

@@ -45,4 +45,25 @@ Public Class DiarioEquipamentoTests
         Assert.Equal("true", api.Postar("DiarioEquipamento/ExcluirDados", "{""codigo"":11000,""numero_sequencia"":1,""usuario_logado"":""""}"))
         Assert.Equal(0, CInt(api.Executar("SELECT COUNT(*) FROM DiarioEquipamento WHERE NumPatEqu_DiaEqu = 11000")))
     End Sub
+
+    ''' <summary>An entry altered to leave below the previous entry's arrival reading is not saved; at or above it, it is.</summary>
+    <Fact>
+    Public Sub SaidaAbaixoDaChegadaAnteriorNaoEGravada()
+        api.Permitir("PTAPONTAMENTODIARIO")
+        api.Executar("INSERT INTO Pessoas (Cod_pes, Nome_pes) VALUES (11510, 'Operador')")
+        api.Executar("INSERT INTO Patrimonio (Num_Pat, Empresa_Pat, Obra_Pat) VALUES (11510, 11, 'DE115')")
+        api.Executar("INSERT INTO Equipamento (NumPat_Equ, TipoControle_Equ) VALUES (11510, 0)")
+        api.Executar("INSERT INTO DiarioEquipamento (NumPatEqu_DiaEqu, NumSeq_DiaEqu, DataSaida_DiaEqu, HorimetroSaida_DiaEqu, DataRetorno_DiaEqu, HorimetroRetorno_DiaEqu, CodOperador_DiaEqu) VALUES " &
+            "(11510, 1, '2024-03-01 08:00', 100, '2024-03-01 17:00', 150, 11510), (11510, 2, '2024-03-02 08:00', 160, '2024-03-02 17:00', 200, 11510)")
+        Dim alterar = Sub(saida As Integer) api.Postar("DiarioEquipamento/GravarDados", "{""usuario_logado"":"""",""info_dados"":{""NumPatEqu_DiaEqu"":11510,""NumSeq_DiaEqu"":2," &
+            """DataSaida_DiaEqu"":""2024-03-02T08:00:00"",""HorimetroSaida_DiaEqu"":" & saida & ",""DataRetorno_DiaEqu"":""2024-03-02T17:00:00"",""HorimetroRetorno_DiaEqu"":200," &
+            """Origem_DiaEqu"":""Patio"",""Destino_DiaEqu"":""Obra"",""DescServ_DiaEqu"":""Terraplenagem"",""CodOperador_DiaEqu"":11510," &
+            """EmpObrLotacao_DiaEqu"":11,""CodObrLotacao_DiaEqu"":""DE115"",""UsrCad_DiaEqu"":""ANA"",""DataCad_DiaEqu"":""2024-03-02""}}")
+        Dim saidaGravada = Function() CInt(api.Executar("SELECT HorimetroSaida_DiaEqu FROM DiarioEquipamento WHERE NumPatEqu_DiaEqu = 11510 AND NumSeq_DiaEqu = 2"))
+
+        alterar(120)
+        Assert.Equal(160, saidaGravada())
+        alterar(155)
+        Assert.Equal(155, saidaGravada())
+    End Sub
 End Class
