@@ -446,13 +446,13 @@ Partial Public Class GerManutencaoPat
                 For Each DataRow As DataRow In Manutencao.GetDataSet().Tables(0).Rows
                     CodigoInsumo = DataRow.Item(ItensManut.ColumnNames.CodIns_ItensMnt)
                     If (From c In ItensManutencao
-                        Where c.Insumo_ItensMnt.Trim = CodigoInsumo.Trim).Count > 0 Then
+                        Where c.CodIns_ItensMnt.Trim = CodigoInsumo.Trim).Count > 0 Then
 
                         ' If two incoming items share an insumo code, only the first is updated
                         ' here. The other is not in ListaAlterados, so it is inserted later as a
                         ' new item.
                         IManut = (From c In ItensManutencao
-                                  Where c.Insumo_ItensMnt.Trim = CodigoInsumo.Trim).FirstOrDefault()
+                                  Where c.CodIns_ItensMnt.Trim = CodigoInsumo.Trim).FirstOrDefault()
                         Me.TratarValoresNulos(IManut)
                         Me.AlterarItemManutencao(IManut)
 
