@@ -136,4 +136,26 @@ Public Class OrcamentoTests
         Assert.Equal("I11063", api.Executar("SELECT MAX(Ins_cio) FROM CInsOrca WHERE Empresa_cio = 11062 AND Comp_cio = 'C11062'"))
         Assert.Equal(1, CInt(api.Executar("SELECT COUNT(*) FROM CInsOrca WHERE Empresa_cio = 11062 AND Comp_cio = 'C11062'")))
     End Sub
+
+    ''' <summary>Altering a service's schedule for a period takes out the structures' schedule of that period.</summary>
+    <Fact>
+    Public Sub CronogramaAlteradoTiraOCronogramaDasEstruturasDoPeriodo()
+        api.Permitir("OBORCOBR")
+        For Each comando In {
+            "INSERT INTO Empresas (Codigo_emp, Desc_emp) VALUES (11530, 'Onze mil')",
+            "INSERT INTO Obras (Empresa_obr, Cod_obr, Descr_obr, Status_obr) VALUES (11530, 'O1153', 'Torre', 0)",
+            "INSERT INTO Orcamento (Empresa_orc, Obra_orc, Cod_orc, Desc_orc) VALUES (11530, 'O1153', 1, 'Torre')",
+            "INSERT INTO Planilha (Empresa_pla, Obra_pla, NumOrca_pla, Serv_pla, Item_pla, Qdade_pla, Descr_pla, Unid_pla) VALUES (11530, 'O1153', 1, 'S1153', '01', 100, 'Alvenaria', 'm2')"}
+            api.Executar(comando)
+        Next
+        Dim cronograma = Function(quantidade As Integer) "{""usuario"":""API"",""empresa"":11530,""obra"":""O1153"",""numOrcamento"":1,""item"":""01"",""servico"":""S1153""," &
+            """periodo"":""2024-03-01"",""quantidade"":" & quantidade & "}"
+        api.Postar("Orcamento/InserirPlanilhaCronograma", cronograma(40))
+        api.Executar("INSERT INTO EstruturaOrcaCronograma (Empresa_eoc, Obra_eoc, NumOrca_eoc, Serv_eoc, Item_eoc, Periodo_eoc, Sequencia_eoc, Qtde_eoc) VALUES (11530, 'O1153', 1, 'S1153', '01', '2024-03-01', '1', 40)")
+
+        api.Postar("Orcamento/AlterarPlanilhaCronograma", cronograma(30))
+
+        Assert.Equal(30, CInt(api.Executar("SELECT SUM(Qtde_plm) FROM PlanilhaCronograma WHERE Empresa_plm = 11530")))
+        Assert.Equal(0, CInt(api.Executar("SELECT COUNT(*) FROM EstruturaOrcaCronograma WHERE Empresa_eoc = 11530")))
+    End Sub
 End Class

@@ -2479,7 +2479,7 @@ Public Class Orcamento
                     gerOrcaCronograma.AtualizarPlanilhaCronograma(Me.oPlanilhaCronogramainfo)
 
                     'Excluir cronograma de estruturas
-                    If Not resultado.Sucesso Then
+                    If estCronoInfo.RowCount > 0 Then
                         While Not estCronoInfo.DefaultView.EOF
                             estruturaCronograma = estCronoInfo.GetInfoData()
                             gerOrcaCronograma.ExcluirEstruturaOrcaCronograma(estruturaCronograma)
