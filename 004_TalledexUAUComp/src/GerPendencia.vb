@@ -794,9 +794,7 @@ Public Class GerPendencia
                     ' The user filter is written by hand after the generated SELECT and joins. The
                     ' BO must therefore have no Where values of its own, or the generated text
                     ' would already contain a WHERE.
-                    sql.Append(" WHERE Pendencia.QuemR_Pen = '" + Replace(quemResolve, "'", "''") + "'")
-                    ' 0 = Pendente
-                    sql.Append(" AND Pendencia.Status_pen = 0 ")
+                    sql.Append(" WHERE (Pendencia.QuemR_Pen = '" + Replace(quemResolve, "'", "''") + "'")
 
                     ' When dtIni is set, dtFim must be set too, because both bound the BETWEEN.
                     ' Also, the date filter and the representative conditions below never apply
@@ -818,6 +816,8 @@ Public Class GerPendencia
                         sql.Append("                           WHERE Login_usr = '" + Replace(quemResolve, "'", "''") + "') ")
                         sql.Append("   AND RepresentaDepartamento_usr = 1)")
                     End If
+                    ' 0 = Pendente
+                    sql.Append(") AND Pendencia.Status_pen = 0 ")
 
                     ' The hand-written WHERE is appended to the generated text, so the order of
                     ' the two parts must stay as it is.
