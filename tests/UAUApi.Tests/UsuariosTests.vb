@@ -109,4 +109,17 @@ Public Class UsuariosTests
         Assert.Equal({"10013 V1000 Torre Azul", "10013 V1001 Casa Verde"}, obras(""))
         Assert.Equal({"10013 V1001 Casa Verde"}, obras(",""Obra"":""verde"""))
     End Sub
+
+    ''' <summary>A work with no state is listed among the user's works, and left out when a state is asked for.</summary>
+    <Fact>
+    Public Sub ObraSemUfDoUsuario()
+        api.Executar("INSERT INTO Empresas (Codigo_emp, Desc_emp) VALUES (14501, 'Empresa 14501')")
+        api.Executar("INSERT INTO Obras (Empresa_obr, Cod_obr, Descr_obr, Status_obr) VALUES (14501, 'U4500', 'Sem UF 14500', 0)")
+        api.Executar("INSERT INTO ObrUsr (Usr_uo, Emp_uo, Obr_uo) VALUES ('U14500', 14501, 'U4500')")
+        Dim obras = Function(filtro As String) String.Join("|", JArray.Parse(api.Postar("Usuarios/SelecionarTodasEmpresasObrasPorUsuario", "{""usuario"":""U14500""" & filtro & "}")).
+            Select(Function(o) $"{o("Codigo_emp")} {o("Cod_obr")}"))
+
+        Assert.Equal("14501 U4500", obras(""))
+        Assert.Equal("", obras(",""Obra"":""uf"",""UF"":""go"""))
+    End Sub
 End Class
