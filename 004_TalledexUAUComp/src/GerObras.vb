@@ -84,7 +84,7 @@ Partial Public Class GerObras
                     .Where.Usr_uo.Value = usuario
 
                     Using empresas = New Repositorio.Empresas()
-                        empresas.Where.Codigo_emp.Operator = WhereParameter.Operand.Equal_
+                        empresas.Where.Codigo_emp.Operator = WhereParameter.Operand.Major
                         empresas.Where.Codigo_emp.Value = 0
                         .Query.AddWhereParemeter(empresas.Where.Codigo_emp)
                     End Using

@@ -122,4 +122,14 @@ Public Class UsuariosTests
         Assert.Equal("14501 U4500", obras(""))
         Assert.Equal("", obras(",""Obra"":""uf"",""UF"":""go"""))
     End Sub
+
+    ''' <summary>RetornarEmpresasUsuario lists the companies the user is tied to in ObrUsr, each once, by name.</summary>
+    <Fact>
+    Public Sub EmpresasDoUsuario()
+        api.Executar("INSERT INTO Empresas (Codigo_emp, Desc_emp) VALUES (14502, 'Beta 14502'), (14503, 'Alfa 14503')")
+        api.Executar("INSERT INTO ObrUsr (Usr_uo, Emp_uo, Obr_uo) VALUES ('U14502', 14502, 'X4502'), ('U14502', 14502, 'X4503'), ('U14502', 14503, 'X4502')")
+
+        Assert.Equal("14503 Alfa 14503|14502 Beta 14502", String.Join("|", JArray.Parse(api.Postar("Usuarios/RetornarEmpresasUsuario", "{""usuario"":""U14502""}")).
+            Select(Function(e) $"{e("Codigo_emp")} {e("Desc_emp")}")))
+    End Sub
 End Class
