@@ -132,4 +132,33 @@ Public Class UsuariosTests
         Assert.Equal("14503 Alfa 14503|14502 Beta 14502", String.Join("|", JArray.Parse(api.Postar("Usuarios/RetornarEmpresasUsuario", "{""usuario"":""U14502""}")).
             Select(Function(e) $"{e("Codigo_emp")} {e("Desc_emp")}")))
     End Sub
+
+    ''' <summary>
+    ''' A user's placements with their department's and post's names (one whose department has no row is left out),
+    ''' and a department and post held by the user told from a post the user does not hold there.
+    ''' </summary>
+    <Fact>
+    Public Sub LotacaoDoUsuarioEValidacaoDoCargo()
+        api.Executar("INSERT INTO Departamentos (Cod_cad, Descr_cad) VALUES ('D1500', 'Obras 15000')")
+        api.Executar("INSERT INTO Cargos (Cod_cad, Descr_cad) VALUES ('C1500', 'Engenheiro 15000'), ('C1501', 'Mestre 15000')")
+        api.Executar("INSERT INTO UsrLot (User_ul, Depto_ul, Cargo_ul) VALUES ('U15000', 'D1500', 'C1500'), ('U15000', 'D1599', 'C1501')")
+
+        Dim lotacao = JArray.Parse(api.Postar("Usuarios/RetornarLotacaoUsuario", "{""usuario"":""U15000""}"))
+        Assert.Equal({"D1500 Obras 15000 C1500 Engenheiro 15000"}, lotacao.Select(Function(l) $"{l("codDepto")} {l("descDepto")} {l("codCargo")} {l("descCargo")}"))
+
+        Dim valida = Function(cargo As String) CBool(api.Postar("Usuarios/ValidarDepartamentoCargoExisteLotacaoUsuario",
+            "{""usuario"":""U15000"",""departamento"":""D1500"",""cargo"":""" & cargo & """}"))
+        Assert.True(valida("C1500"))
+        Assert.False(valida("C1501"))
+    End Sub
+
+    ''' <summary>User groups found by a piece of their description, a page at a time, with the number of pages.</summary>
+    <Fact>
+    Public Sub GruposDeUsuarioPesquisadosEPaginados()
+        api.Executar("INSERT INTO GruposDeUsuario (Cod_cad, Descr_cad) VALUES ('G1500', 'Grupo15x A'), ('G1501', 'Grupo15x B'), ('G1502', 'Grupo15x C'), ('G1503', 'Outro 15000')")
+
+        Dim pagina = JObject.Parse(api.Postar("Usuarios/ListarGrupos", "{""searchText"":""Grupo15x"",""Page"":2,""pageSize"":2}"))
+        Assert.Equal({"G1502 Grupo15x C"}, pagina("Lista").Select(Function(g) $"{g("Codigo")} {g("Descricao")}"))
+        Assert.Equal(2, CInt(pagina("TotalPage")))
+    End Sub
 End Class
