@@ -62,4 +62,23 @@ Public Class SegurancaTests
             "{""programa"":""P10101"",""permissao_solicitada"":8},{""programa"":""P10101"",""permissao_solicitada"":32}]}"))
         Assert.Equal({"8 True", "32 False"}, permissoes.Select(Function(p) $"{p("TipoPermissao")} {p("TemPermissao")}"))
     End Sub
+
+    ''' <summary>
+    ''' The API's login holds in a work the rights given it there (8), and elsewhere those of the program (2); a work's
+    ''' level of 0 falls back to the program's too.
+    ''' </summary>
+    <Fact>
+    Public Sub PermissaoNaObraVenceADoPrograma()
+        api.Permitir("P15000")
+        api.Executar("UPDATE UsrProg SET Atrib_up = 2 WHERE User_up = '' AND Prog_up = 'P15000'")
+        api.Executar("INSERT INTO ObrUsrPerm (Emp_po, Obra_po, Usr_po, Prg_po, Nivel_po) VALUES (15000, 'W1500', '', 'P15000', 8), (15000, 'W1501', '', 'P15000', 0)")
+
+        Dim tem = Function(obra As String, direito As Integer) CBool(api.Postar("Seguranca/ChecarPermissaoObra",
+            "{""programa"":""P15000"",""permissao_solicitada"":" & direito & ",""empresa"":15000,""obra"":""" & obra & """}"))
+        Assert.True(tem("W1500", 8))
+        Assert.False(tem("W1500", 2))
+        Assert.False(tem("W1501", 8))
+        Assert.True(tem("W1501", 2))
+        Assert.True(tem("W1502", 2))
+    End Sub
 End Class
