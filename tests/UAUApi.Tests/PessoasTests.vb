@@ -143,4 +143,16 @@ Public Class PessoasTests
         Dim pessoa = JObject.Parse(api.Postar("Pessoas/ConsultarPessoasPorChave", "{""codigo_pessoa"":10032}"))
         Assert.Equal("Tales 10031 Ltda 12345678000190", $"{pessoa.GetValue("nome_pes", StringComparison.OrdinalIgnoreCase)} {pessoa.GetValue("cpf_pes", StringComparison.OrdinalIgnoreCase)}")
     End Sub
+
+    ''' <summary>People of one document told apart by their birth date; without a date all of that document come.</summary>
+    <Fact>
+    Public Sub PessoasDoDocumentoPelaDataDeNascimento()
+        api.Executar("INSERT INTO Pessoas (Cod_pes, Nome_pes, Cpf_pes, Dtnasc_pes) VALUES (15000, 'Ana 15000', '15000150001', '1980-05-06'), " &
+            "(15001, 'Beto 15001', '15000150001', '1991-07-08'), (15002, 'Caio 15002', '15000150002', '1980-05-06')")
+
+        Dim pessoas = Function(data As String) JArray.Parse(api.Postar("Pessoas/ConsultarPessoasPorCPFCNPJDataNascimento",
+            "{""cpf_cnpj"":""15000150001""" & data & "}"))(0)("Pessoas").Skip(1).Select(Function(p) CInt(p("Cod_pes"))).OrderBy(Function(c) c)
+        Assert.Equal({15000}, pessoas(",""data_nasc"":""1980-05-06"""))
+        Assert.Equal({15000, 15001}, pessoas(""))
+    End Sub
 End Class
