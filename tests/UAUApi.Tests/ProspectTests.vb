@@ -159,4 +159,26 @@ Public Class ProspectTests
         Assert.Equal("true", api.Postar("Prospect/ExisteProspectComEsteEmail", "{""num_ppt"":10086,""email_ppt"":""ivo10084@exemplo.com.br""}"))
         Assert.Equal("false", api.Postar("Prospect/ExisteProspectComEsteEmail", "{""num_ppt"":10084,""email_ppt"":""ivo10084@exemplo.com.br""}"))
     End Sub
+
+    ''' <summary>
+    ''' A prospect's dependents with their name, degree and responsible's name (null for one without a responsible), and
+    ''' whether it has a spouse (degree 1) among them: a prospect whose only link is a child has none.
+    ''' </summary>
+    <Fact>
+    Public Sub DependentesDoProspectEConjuge()
+        api.Executar("INSERT INTO GrauParentesco (Num_Gpar, Descricao_Gpar) SELECT 1, 'Conjuge' WHERE NOT EXISTS (SELECT 1 FROM GrauParentesco WHERE Num_Gpar = 1)")
+        api.Executar("INSERT INTO GrauParentesco (Num_Gpar, Descricao_Gpar) SELECT 3, 'Filho' WHERE NOT EXISTS (SELECT 1 FROM GrauParentesco WHERE Num_Gpar = 3)")
+        api.Executar("INSERT INTO Pessoas (Cod_pes, Nome_pes) VALUES (15010, 'Rita 15010')")
+        api.Executar("INSERT INTO Prospect (Num_ppt, Nome_ppt, Tipo_ppt, DataCad_ppt, UsrCad_ppt, CodPesRespons_ppt) VALUES (15000, 'Ana 15000', 0, '2024-05-02', 'ANA', NULL), " &
+            "(15001, 'Beto 15001', 0, '2024-05-02', 'ANA', 15010), (15002, 'Caio 15002', 0, '2024-05-02', 'ANA', NULL), (15003, 'Dora 15003', 0, '2024-05-02', 'ANA', NULL)")
+        api.Executar("INSERT INTO ProspectDependente (NumPpt_Pdep, NumPptDep_Pdep, NumGPar_Pdep) VALUES (15000, 15001, 1), (15000, 15002, 3), (15003, 15002, 3)")
+
+        Dim dependentes = JArray.Parse(api.Postar("Prospect/ConsultarDependentesProspect", "{""cod_prospect"":15000}"))(0)("Dependentes").Skip(1)
+        Assert.Equal({"15001 Beto 15001 1 Rita 15010", "15002 Caio 15002 3 null"},
+            dependentes.Select(Function(d) $"{d("NumPptDep_Pdep")} {d("Nome_ppt")} {CStr(d("DescrGrau")).Split(" "c)(0)} {d("Nome_pes")}").OrderBy(Function(d) d))
+
+        Dim temConjuge = Function(prospect As Integer) CBool(api.Postar("Prospect/ProspectPossuiConjuge", "{""cod_prospect"":" & prospect & "}"))
+        Assert.True(temConjuge(15000))
+        Assert.False(temConjuge(15003))
+    End Sub
 End Class
