@@ -45,4 +45,17 @@ Public Class IntegracaoSPCTests
         Assert.Equal(0, CInt(api.Executar("SELECT COUNT(*) FROM SPCSerasa WHERE Num_spc = 10110")))
         Assert.Equal("false", enviada())
     End Sub
+
+    ''' <summary>The holders with installments sent to SPC in the status asked for, each once however many it has.</summary>
+    <Fact>
+    Public Sub TitularesComParcelasEnviadasPeloStatus()
+        api.Executar("INSERT INTO Pessoas (Cod_pes, Nome_pes, Cpf_pes) VALUES (15020, 'Ana 15020', '15020150201'), (15021, 'Beto 15021', '15021150211')")
+        api.Executar("INSERT INTO SPCSerasa (Num_spc, Empresa_spc, Obra_spc, NumVen_spc, TipoPar_spc, NumParc_spc, NumParcGer_spc, ValParc_spc, CodPes_spc, Status_spc) VALUES " &
+            "(15020, 15000, 'S1502', 15020, 'P', 1, 1, 500, 15020, 0), (15021, 15000, 'S1502', 15020, 'P', 2, 1, 500, 15020, 0), (15022, 15000, 'S1502', 15021, 'P', 1, 1, 500, 15021, 1)")
+
+        Dim titulares = Function(status As Integer) CType(JArray.Parse(api.Postar("IntegracaoSPC/ConsultarTitularVendaComParcelasEnviadasSPC", "{""status"":" & status & "}"))(0), JObject).
+            Properties().First().Value.Skip(1).Select(Function(t) CInt(t("Cod_pes"))).Where(Function(c) c = 15020 OrElse c = 15021)
+        Assert.Equal({15020}, titulares(0))
+        Assert.Equal({15021}, titulares(1))
+    End Sub
 End Class
