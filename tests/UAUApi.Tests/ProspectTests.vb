@@ -181,4 +181,29 @@ Public Class ProspectTests
         Assert.True(temConjuge(15000))
         Assert.False(temConjuge(15003))
     End Sub
+
+    ''' <summary>
+    ''' A prospect's responsible is changed: the former one's open history row is closed today with its note, the new one
+    ''' gets an open row; an inactive person is refused as the new responsible and nothing changes.
+    ''' </summary>
+    <Fact>
+    Public Sub ResponsavelDoProspectTrocadoFechaOHistoricoAnterior()
+        api.Permitir("CRPROSPECT")
+        api.Executar("INSERT INTO Pessoas (Cod_pes, Nome_pes, AtInat_pes) VALUES (15031, 'Ivo 15031', 0), (15032, 'Lia 15032', 0), (15033, 'Mel 15033', 1)")
+        api.Executar("INSERT INTO Prospect (Num_ppt, Nome_ppt, Tipo_ppt, DataCad_ppt, UsrCad_ppt, CodPesRespons_ppt) VALUES (15030, 'Ana 15030', 0, '2024-05-02', 'ANA', 15031)")
+        api.Executar("INSERT INTO ProspectHistoricoRespons (NumProsp_phr, Num_phr, CodPesRespons_phr, DataCad_phr, UsrCad_phr) VALUES (15030, 1, 15031, '2024-05-02', 'ANA')")
+        Dim trocar = Function(novo As Integer) api.Cliente.PostAsync("api/v1/Prospect/AlterarResponsavelProspect",
+            New StringContent("{""numProspect"":15030,""novoResponsavel"":" & novo & ",""codEmpresa"":0}", Text.Encoding.UTF8, "application/json")).Result
+
+        Dim recusada = trocar(15033)
+        Assert.Equal(Net.HttpStatusCode.BadRequest, recusada.StatusCode)
+        Assert.Contains("[15033]", recusada.Content.ReadAsStringAsync().Result)
+        Assert.Equal(15031, CInt(api.Executar("SELECT CodPesRespons_ppt FROM Prospect WHERE Num_ppt = 15030")))
+
+        Dim aceita = trocar(15032)
+        Assert.Equal("15030", aceita.Content.ReadAsStringAsync().Result)
+        Assert.Equal(15032, CInt(api.Executar("SELECT CodPesRespons_ppt FROM Prospect WHERE Num_ppt = 15030")))
+        Assert.Equal("Alterado na tela de manutenção de prospect", api.Executar($"SELECT Obs_phr FROM ProspectHistoricoRespons WHERE NumProsp_phr = 15030 AND Num_phr = 1 AND DataFim_phr = '{Date.Today:yyyy-MM-dd}'"))
+        Assert.Equal(1, CInt(api.Executar("SELECT COUNT(*) FROM ProspectHistoricoRespons WHERE NumProsp_phr = 15030 AND CodPesRespons_phr = 15032 AND DataFim_phr IS NULL")))
+    End Sub
 End Class
