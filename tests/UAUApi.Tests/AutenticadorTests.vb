@@ -50,4 +50,20 @@ Public Class AutenticadorTests
             Assert.Contains("Usuário não está logado!", resposta.Content.ReadAsStringAsync().Result)
         Next
     End Sub
+
+    ''' <summary>
+    ''' The app answers no user to a wrong password, nor to a login of a person's portal (longer than a user's) whose
+    ''' password is not the one stored. (A right one would get a token, which this build cannot sign: its signing key
+    ''' is not in the code.)
+    ''' </summary>
+    <Fact>
+    Public Sub AplicativoNaoEntregaUsuarioComSenhaErrada()
+        api.Executar("INSERT INTO Usuarios (Login_usr, Nome_usr, Status_usr) VALUES ('U15040', 'Usuario 15040', 0)")
+        api.Postar("Seguranca/AlterarSenha", "{""usuario"":""U15040"",""senha"":""Casa2024""}")
+        api.Executar("INSERT INTO Pessoas (Cod_pes, Nome_pes, Login_pes, Senha_pes) VALUES (15040, 'Ana 15040', 'cliente15040', 'outra')")
+        Dim entrar = Function(login As String, senha As String) api.Postar("Autenticador/AutenticarUsuarioApp", "{""Login"":""" & login & """,""Senha"":""" & senha & """}")
+
+        Assert.Equal("[]", entrar("U15040", "Casa2025"))
+        Assert.Equal("[]", entrar("cliente15040", "Casa2024"))
+    End Sub
 End Class
