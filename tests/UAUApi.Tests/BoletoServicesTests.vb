@@ -89,4 +89,27 @@ Public Class BoletoServicesTests
         Dim pdf = Text.Encoding.GetEncoding("iso-8859-1").GetString(Convert.FromBase64String(JToken.Parse(api.Postar("BoletoServices/GerarPDFBoleto", "{""cod_banco"":104,""seu_numero"":10102}")).Value(Of String)()))
         Assert.StartsWith("%PDF", pdf)
     End Sub
+
+    ''' <summary>
+    ''' The holders of the sale a slip pays are counted once each however many of its installments the slip holds, and
+    ''' only the main holders (type 0), not the others.
+    ''' </summary>
+    <Fact>
+    Public Sub QuantidadeDeTitularesDoBoleto()
+        api.Executar("INSERT INTO RecebAuto (SeuNum_Rea, Banco_Rea, NumParcPrc_Rea, TipoPrc_Rea, NumParcGerPrc_Rea, Empresa_rea, ObraPrc_Rea, NumVendPrc_Rea) VALUES " &
+            "(15050, 15050, 1, 'P', 1, 15000, 'B1505', 15050), (15050, 15050, 2, 'P', 1, 15000, 'B1505', 15050), (15051, 15050, 1, 'P', 1, 15000, 'B1505', 15051)")
+        api.Executar("INSERT INTO VendaClientes (Empresa_cven, Obra_CVen, Num_CVen, Cliente_CVen, Tipo_Cven) VALUES " &
+            "(15000, 'B1505', 15050, 15050, 0), (15000, 'B1505', 15050, 15051, 0), (15000, 'B1505', 15050, 15052, 1), (15000, 'B1505', 15051, 15050, 0)")
+
+        Dim titulares = Function(seuNumero As Integer) CInt(api.Postar("BoletoServices/ObterQtdTitular", "{""cod_banco"":""15050"",""seu_numero"":""" & seuNumero & """}"))
+        Assert.Equal(2, titulares(15050))
+        Assert.Equal(1, titulares(15051))
+    End Sub
+
+    ''' <summary>A bar code's digitable line: its fields in the line's order, each of the first three with its modulo 10 digit.</summary>
+    <Fact>
+    Public Sub LinhaDigitavelDoCodigoDeBarras()
+        Assert.Equal("""00190.50095 40144.816069 06809.350314 3 37370000000100""",
+            api.Postar("BoletoServices/ObterLinhaDigitavel", "{""codigode_barras"":""00193373700000001000500940144816060680935031""}"))
+    End Sub
 End Class
