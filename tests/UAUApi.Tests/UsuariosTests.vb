@@ -161,4 +161,29 @@ Public Class UsuariosTests
         Assert.Equal({"G1502 Grupo15x C"}, pagina("Lista").Select(Function(g) $"{g("Codigo")} {g("Descricao")}"))
         Assert.Equal(2, CInt(pagina("TotalPage")))
     End Sub
+
+    ''' <summary>
+    ''' The active users whose level in a work's program reaches the access asked for (an inactive one and a lower level
+    ''' are left out).
+    ''' </summary>
+    <Fact>
+    Public Sub UsuariosComAcessoAoProgramaNaObra()
+        api.Executar("INSERT INTO Programas (Cod_prg, Tit_prg, AtInat_prg) VALUES ('P15060', 'Programa 15060', 0)")
+        api.Executar("INSERT INTO Usuarios (Login_usr, Nome_usr, Status_usr) VALUES ('U15060', 'Ana 15060', 0), ('U15061', 'Beto 15061', 0), ('U15062', 'Caio 15062', 1)")
+        api.Executar("INSERT INTO ObrUsrPerm (Emp_po, Obra_po, Usr_po, Prg_po, Nivel_po) VALUES (15000, 'W1506', 'U15060', 'P15060', 8), " &
+            "(15000, 'W1506', 'U15061', 'P15060', 2), (15000, 'W1506', 'U15062', 'P15060', 8)")
+
+        Dim usuarios = JArray.Parse(api.Postar("Usuarios/ConsultarUsuariosPorProgramaPermissao", "{""programa"":""P15060"",""acesso"":4,""empresa"":15000,""obra"":""W1506""}"))
+        Assert.Equal({"U15060"}, usuarios.Select(Function(u) CStr(u("userid"))))
+    End Sub
+
+    ''' <summary>The users whose profile a user may copy, with their names.</summary>
+    <Fact>
+    Public Sub UsuariosDeQuemOPerfilPodeSerCopiado()
+        api.Executar("INSERT INTO Usuarios (Login_usr, Nome_usr) VALUES ('U15063', 'Dora 15063'), ('U15064', 'Eva 15064'), ('U15065', 'Fabio 15065')")
+        api.Executar("INSERT INTO UsrPermCopia (Usr_upc, UsrCopia_upc) VALUES ('U15063', 'U15064'), ('U15063', 'U15065'), ('U15064', 'U15065')")
+
+        Dim copias = CType(JArray.Parse(api.Postar("Usuarios/ConsultarUsuariosPermissaoCopiaDePerfil", "{""login"":""U15063""}"))(0), JObject).Properties().First().Value.Skip(1)
+        Assert.Equal({"U15064 Eva 15064", "U15065 Fabio 15065"}, copias.Select(Function(c) $"{c("login_usr")} {c("nome_usr")}").OrderBy(Function(c) c))
+    End Sub
 End Class
