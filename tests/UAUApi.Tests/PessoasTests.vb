@@ -155,4 +155,19 @@ Public Class PessoasTests
         Assert.Equal({15000}, pessoas(",""data_nasc"":""1980-05-06"""))
         Assert.Equal({15000, 15001}, pessoas(""))
     End Sub
+
+    ''' <summary>
+    ''' Active people found by name, each with the salary of their record: an employee, and one with no quality record;
+    ''' an inactive one and one marked neither client, supplier nor employee are left out.
+    ''' </summary>
+    <Fact>
+    Public Sub PessoasAtivasPesquisadasComSeuSalario()
+        api.Executar("INSERT INTO Pessoas (Cod_pes, Nome_pes, AtInat_pes) VALUES (15070, 'Func15070 Ana', 0), (15071, 'Func15070 Beto', 0), (15072, 'Func15070 Caio', 1), (15073, 'Func15070 Dora', 0)")
+        api.Executar("INSERT INTO PesSGQ (CodPessoas_pes, Emp_pes, Funcionario_Pes, Cliente_pes, Fornecedor_pes) VALUES (15070, 15000, 1, 0, 0), (15073, 15000, 0, 0, 0)")
+        api.Executar("INSERT INTO SalarioFunc (CodPes_SalF, Num_SalF, Renda_SalF, Moeda_SalF) VALUES (15070, 1, 3000, 'R$')")
+
+        Dim pagina = JObject.Parse(api.Postar("Pessoas/ConsultarPessoasFuncionariosAtivos", "{""Page"":1,""PageSize"":10,""SearchText"":""Func15070""}"))
+        Assert.Equal({"15070 3000", "15071 0"}, pagina("Lista").Select(Function(p) $"{p("codPessoa")} {CDec(p("Renda"))}"))
+        Assert.Equal(1, CInt(pagina("TotalPage")))
+    End Sub
 End Class
