@@ -81,4 +81,18 @@ Public Class SegurancaTests
         Assert.True(tem("W1501", 2))
         Assert.True(tem("W1502", 2))
     End Sub
+
+    ''' <summary>The contracts, with their supplier's name, of the works a user works in; a stopped work's are left out.</summary>
+    <Fact>
+    Public Sub ContratosDasObrasDoUsuarioSemAParalisada()
+        api.Executar("INSERT INTO Empresas (Codigo_emp, Desc_emp) VALUES (15080, 'Emp 15080')")
+        api.Executar("INSERT INTO Obras (Empresa_obr, Cod_obr, Descr_obr, Status_obr) VALUES (15080, 'W1508', 'Torre', 0), (15080, 'W1509', 'Parada', 1)")
+        api.Executar("INSERT INTO ObrUsr (Usr_uo, Emp_uo, Obr_uo) VALUES ('U15080', 15080, 'W1508'), ('U15080', 15080, 'W1509')")
+        api.Executar("INSERT INTO Pessoas (Cod_pes, Nome_pes) VALUES (15080, 'Forn 15080'), (15081, 'Forn 15081')")
+        api.Executar("INSERT INTO Contratos (Empresa_cont, Cod_cont, Obra_cont, CodPes_cont, Objeto_cont, Status_cont) VALUES " &
+            "(15080, 15080, 'W1508', 15080, 'Estrutura', 0), (15080, 15082, 'W1508', 15081, 'Pintura', 0), (15080, 15081, 'W1509', 15080, 'Parado', 0)")
+
+        Dim contratos = CType(JArray.Parse(api.Postar("Seguranca/ConsultarObrasEmpresasContratosPorUsuario", "{""login_usuario"":""U15080""}"))(0), JObject)("Obras").Skip(1)
+        Assert.Equal({"W1508 15080 Forn 15080", "W1508 15082 Forn 15081"}, contratos.Select(Function(c) $"{c("Cod_obr")} {c("Cod_cont")} {c("Nome_pes")}").OrderBy(Function(c) c))
+    End Sub
 End Class
