@@ -206,4 +206,22 @@ Public Class ProspectTests
         Assert.Equal("Alterado na tela de manutenção de prospect", api.Executar($"SELECT Obs_phr FROM ProspectHistoricoRespons WHERE NumProsp_phr = 15030 AND Num_phr = 1 AND DataFim_phr = '{Date.Today:yyyy-MM-dd}'"))
         Assert.Equal(1, CInt(api.Executar("SELECT COUNT(*) FROM ProspectHistoricoRespons WHERE NumProsp_phr = 15030 AND CodPesRespons_phr = 15032 AND DataFim_phr IS NULL")))
     End Sub
+
+    ''' <summary>
+    ''' A seller's commission hierarchy in a work: the hierarchy whose structure holds the seller's post with a commission
+    ''' distributed in that work; 0 in another work, or for a post outside the structure.
+    ''' </summary>
+    <Fact>
+    Public Sub HierarquiaDeComissaoDoVendedorNaObra()
+        api.Executar("INSERT INTO HierarquiaIntegrante (CodHrq_hqi, CodCargo_hqi, CodPes_hqi) VALUES (15090, 'C1509', 15090), (15090, 'C1510', 15091)")
+        api.Executar("INSERT INTO HierarquiaEstrutura (CodHrq_hqe, CodCargo_hqe, NumNivel_hqe) VALUES (15090, 'C1509', 1)")
+        api.Executar("INSERT INTO ComissaoDistribuicao (CodHrq_cob, CodCargo_cob, NumCom_cob) VALUES (15090, 'C1509', 15090), (15090, 'C1510', 15090)")
+        api.Executar("INSERT INTO ComissaoObra (Empresa_cob, Obra_cob, NumCom_cob) VALUES (15000, 'W1509', 15090)")
+
+        Dim hierarquia = Function(obra As String, pessoa As Integer) CInt(api.Postar("Prospect/VerificaVendedorEstruturaComissao",
+            "{""empresa"":15000,""obra"":""" & obra & """,""cod_pes"":" & pessoa & "}"))
+        Assert.Equal(15090, hierarquia("W1509", 15090))
+        Assert.Equal(0, hierarquia("W1510", 15090))
+        Assert.Equal(0, hierarquia("W1509", 15091))
+    End Sub
 End Class
