@@ -186,4 +186,25 @@ Public Class UsuariosTests
         Dim copias = CType(JArray.Parse(api.Postar("Usuarios/ConsultarUsuariosPermissaoCopiaDePerfil", "{""login"":""U15063""}"))(0), JObject).Properties().First().Value.Skip(1)
         Assert.Equal({"U15064 Eva 15064", "U15065 Fabio 15065"}, copias.Select(Function(c) $"{c("login_usr")} {c("nome_usr")}").OrderBy(Function(c) c))
     End Sub
+
+    ''' <summary>
+    ''' Recovering access by a user's login: one with an e-mail is let through (1) with the e-mail and the login ciphered,
+    ''' one without an e-mail and an unknown login are refused (0) with their messages.
+    ''' </summary>
+    <Fact>
+    Public Sub RecuperacaoDeAcessoPeloLoginDoUsuario()
+        api.Executar("INSERT INTO Usuarios (Login_usr, Nome_usr, Status_usr, Email_usr) VALUES ('U15100', 'Ana 15100', 0, 'u15100@exemplo.com.br'), ('U15101', 'Beto 15101', 0, '')")
+        api.Postar("Seguranca/AlterarSenha", "{""usuario"":""U15100"",""senha"":""Casa2024""}")
+        Dim recuperar = Function(login As String) JObject.Parse(api.Postar("Usuarios/RecuperarUsuarioSenhaPorLogin", "{""login"":""" & login & """}"))
+
+        Dim permitido = recuperar("U15100")
+        Assert.Equal("1 Acesso permitido u15100@exemplo.com.br", $"{permitido("Status")} {permitido("Mensagem")} {permitido("Email")}")
+        Assert.False(String.IsNullOrEmpty(CStr(permitido("Usuario"))))
+        Assert.NotEqual("U15100", CStr(permitido("Usuario")))
+
+        Dim semEmail = recuperar("U15101")
+        Assert.Equal("0 O login informado não possui email cadastrado no sistema, entre em contato conosco para atualizar seus dados.", $"{semEmail("Status")} {semEmail("Mensagem")}")
+        Dim invalido = recuperar("U15199")
+        Assert.Equal("0 Login inválido", $"{invalido("Status")} {invalido("Mensagem")}")
+    End Sub
 End Class
