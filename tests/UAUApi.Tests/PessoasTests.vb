@@ -170,4 +170,29 @@ Public Class PessoasTests
         Assert.Equal({"15070 3000", "15071 0"}, pagina("Lista").Select(Function(p) $"{p("codPessoa")} {CDec(p("Renda"))}"))
         Assert.Equal(1, CInt(pagina("TotalPage")))
     End Sub
+
+    ''' <summary>
+    ''' Clients in arrears: a sale with installments due longer ago than the days asked comes once; a sale whose
+    ''' installment is not yet due that long does not.
+    ''' </summary>
+    <Fact>
+    Public Sub InadimplentesPorVendaComParcelaVencidaHaDias()
+        api.Executar("INSERT INTO ContasReceber (Empresa_prc, Obra_Prc, NumVend_prc, NumParc_Prc, Tipo_Prc, NumParcGer_Prc, Cliente_Prc, Data_Prc) VALUES " &
+            "(15000, 'X1511', 15110, 1, 'P', 1, 15110, '2020-01-10'), (15000, 'X1511', 15110, 2, 'P', 1, 15110, '2020-02-10'), (15000, 'X1511', 15111, 1, 'P', 1, 15110, '2099-01-10')")
+
+        Dim inadimplentes = CType(JArray.Parse(api.Postar("Pessoas/ConsultarPessoasInadimplentesUAU", "{""parcelasnao_conciliadas"":false,""qtd_dias"":30}"))(0), JObject)("Pessoas").
+            Skip(1).Where(Function(p) CInt(p("Cliente_Prc")) = 15110)
+        Assert.Equal({"X1511 15110 A Receber"}, inadimplentes.Select(Function(p) $"{p("Obra_Prc")} {p("NumVend_prc")} {p("StatusVenda")}"))
+    End Sub
+
+    ''' <summary>The people in a commission hierarchy, once each however many places they hold; others are left out.</summary>
+    <Fact>
+    Public Sub PessoasComEstruturaDeComissao()
+        api.Executar("INSERT INTO Pessoas (Cod_pes, Nome_pes) VALUES (15120, 'Ana 15120'), (15121, 'Beto 15121')")
+        api.Executar("INSERT INTO HierarquiaIntegrante (CodHrq_hqi, CodCargo_hqi, CodPes_hqi) VALUES (15120, 'C1512', 15120), (15121, 'C1512', 15120)")
+
+        Dim pessoas = CType(JArray.Parse(api.Postar("Pessoas/ConsultarPessoaComEstruturaComissao", ""))(0), JObject)("Pessoas").Skip(1).
+            Select(Function(p) CInt(p("Cod_pes"))).Where(Function(c) c = 15120 OrElse c = 15121)
+        Assert.Equal({15120}, pessoas)
+    End Sub
 End Class
