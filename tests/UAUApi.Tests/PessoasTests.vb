@@ -181,7 +181,7 @@ Public Class PessoasTests
             "(15000, 'X1511', 15110, 1, 'P', 1, 15110, '2020-01-10'), (15000, 'X1511', 15110, 2, 'P', 1, 15110, '2020-02-10'), (15000, 'X1511', 15111, 1, 'P', 1, 15110, '2099-01-10')")
 
         Dim inadimplentes = CType(JArray.Parse(api.Postar("Pessoas/ConsultarPessoasInadimplentesUAU", "{""parcelasnao_conciliadas"":false,""qtd_dias"":30}"))(0), JObject)("Pessoas").
-            Skip(1).Where(Function(p) CInt(p("Cliente_Prc")) = 15110)
+            Skip(1).Where(Function(p) CStr(p("Cliente_Prc")) = "15110")
         Assert.Equal({"X1511 15110 A Receber"}, inadimplentes.Select(Function(p) $"{p("Obra_Prc")} {p("NumVend_prc")} {p("StatusVenda")}"))
     End Sub
 
