@@ -58,4 +58,18 @@ Public Class IntegracaoSPCTests
         Assert.Equal({15020}, titulares(0))
         Assert.Equal({15021}, titulares(1))
     End Sub
+
+    ''' <summary>The main holders of sales with receivables, once each; another kind of holder and a sale with none are left out.</summary>
+    <Fact>
+    Public Sub TitularesPrincipaisDeVendasComContasAReceber()
+        api.Executar("INSERT INTO Pessoas (Cod_pes, Nome_pes) VALUES (15130, 'Ana 15130'), (15131, 'Beto 15131'), (15132, 'Caio 15132')")
+        api.Executar("INSERT INTO VendaClientes (Empresa_cven, Obra_CVen, Num_CVen, Cliente_CVen, Tipo_Cven) VALUES " &
+            "(15000, 'X1513', 15130, 15130, 0), (15000, 'X1513', 15130, 15131, 1), (15000, 'X1513', 15132, 15132, 0)")
+        api.Executar("INSERT INTO ContasReceber (Empresa_prc, Obra_Prc, NumVend_prc, NumParc_Prc, Tipo_Prc, NumParcGer_Prc, Cliente_Prc, Data_Prc) VALUES " &
+            "(15000, 'X1513', 15130, 1, 'P', 1, 15130, '2024-01-10'), (15000, 'X1513', 15130, 2, 'P', 1, 15130, '2024-02-10')")
+
+        Dim titulares = CType(JArray.Parse(api.Postar("IntegracaoSPC/ConsultarTitularVendaComContasReceber", "{""filtrar_portitular_principal"":false,""listaemp_obr"":""""}"))(0), JObject).
+            Properties().First().Value.Skip(1).Select(Function(t) CStr(t("Cod_pes"))).Where(Function(c) c.StartsWith("1513"))
+        Assert.Equal({"15130"}, titulares)
+    End Sub
 End Class
