@@ -224,4 +224,14 @@ Public Class ProspectTests
         Assert.Equal(0, hierarquia("W1510", 15090))
         Assert.Equal(0, hierarquia("W1509", 15091))
     End Sub
+
+    ''' <summary>The hierarchies a person is in, each shown with its code and description.</summary>
+    <Fact>
+    Public Sub HierarquiasDaPessoa()
+        api.Executar("INSERT INTO Hierarquia (Cod_hrq, Descr_hrq) VALUES (15140, 'Vendas 15140'), (15141, 'Outra 15141')")
+        api.Executar("INSERT INTO HierarquiaIntegrante (CodHrq_hqi, CodCargo_hqi, CodPes_hqi) VALUES (15140, 'C1514', 15140), (15141, 'C1514', 15141)")
+
+        Dim hierarquias = CType(JArray.Parse(api.Postar("Prospect/ConsultarHierarquiaPorCodigoPes", "{""cod_pes"":15140}"))(0), JObject)("Hierarquia").Skip(1)
+        Assert.Equal({"15140-Vendas 15140"}, hierarquias.Select(Function(h) CStr(h("CodDesc_hrq"))))
+    End Sub
 End Class
