@@ -234,4 +234,16 @@ Public Class ProspectTests
         Dim hierarquias = CType(JArray.Parse(api.Postar("Prospect/ConsultarHierarquiaPorCodigoPes", "{""cod_pes"":15140}"))(0), JObject)("Hierarquia").Skip(1)
         Assert.Equal({"15140-Vendas 15140"}, hierarquias.Select(Function(h) CStr(h("CodDesc_hrq"))))
     End Sub
+
+    ''' <summary>The person code of a user who stands in a commission hierarchy; empty for a user whose person stands in none.</summary>
+    <Fact>
+    Public Sub CodigoDoResponsavelPeloLoginDoUsuario()
+        api.Executar("INSERT INTO Pessoas (Cod_pes, Nome_pes) VALUES (15150, 'Ana 15150'), (15151, 'Beto 15151')")
+        api.Executar("INSERT INTO Usuarios (Login_usr, Nome_usr, CodPes_usr) VALUES ('U15150', 'Ana 15150', 15150), ('U15151', 'Beto 15151', 15151)")
+        api.Executar("INSERT INTO HierarquiaIntegrante (CodHrq_hqi, CodCargo_hqi, CodPes_hqi) VALUES (15150, 'C1515', 15150)")
+
+        Dim responsavel = Function(login As String) api.Postar("Prospect/RetornarCodResponsavel", "{""login"":""" & login & """}")
+        Assert.Equal("15150", JToken.Parse(responsavel("U15150")).ToString())
+        Assert.Equal("""""", responsavel("U15151"))
+    End Sub
 End Class
