@@ -195,4 +195,24 @@ Public Class PessoasTests
             Select(Function(p) CInt(p("Cod_pes"))).Where(Function(c) c = 15120 OrElse c = 15121)
         Assert.Equal({15120}, pessoas)
     End Sub
+
+    ''' <summary>
+    ''' A portal login is free for the person who holds it and for an unused one; one held by another person, or asked for
+    ''' by another pending user, is refused.
+    ''' </summary>
+    <Fact>
+    Public Sub LoginDoPortalSoLivreSeNinguemMaisOUsa()
+        api.Executar("INSERT INTO Pessoas (Cod_pes, Nome_pes, Login_pes) VALUES (15160, 'Ana 15160', 'login15160'), (15161, 'Beto 15161', NULL)")
+        api.Executar("INSERT INTO UsuarioPendenteUauWeb (CodPes_upweb, Login_upweb, Senha_upweb) VALUES (15162, 'pend15162', 'x')")
+        Dim validar = Function(login As String, pessoa As Integer) api.Cliente.PostAsync("api/v1/Pessoas/ValidaLoginAcessoUauWeb", New StringContent(
+            "{""login"":""" & login & """,""codigo_pessoa"":""" & pessoa & """}", Text.Encoding.UTF8, "application/json")).Result
+
+        Assert.Equal(Net.HttpStatusCode.OK, validar("login15160", 15160).StatusCode)
+        Assert.Equal(Net.HttpStatusCode.OK, validar("livre15161", 15161).StatusCode)
+        For Each usado In {"login15160", "pend15162"}
+            Dim recusado = validar(usado, 15161)
+            Assert.Equal(Net.HttpStatusCode.BadRequest, recusado.StatusCode)
+            Assert.Equal("O Login informado está sendo utilizado por outra pessoa", recusado.Content.ReadAsStringAsync().Result)
+        Next
+    End Sub
 End Class
