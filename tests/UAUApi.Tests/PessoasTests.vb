@@ -215,4 +215,17 @@ Public Class PessoasTests
             Assert.Equal("O Login informado está sendo utilizado por outra pessoa", recusado.Content.ReadAsStringAsync().Result)
         Next
     End Sub
+
+    ''' <summary>
+    ''' The advanced search joins its filters: people whose name holds the term and whose main address is in the state and
+    ''' city asked for, with that address; one of another state is left out.
+    ''' </summary>
+    <Fact>
+    Public Sub BuscaAvancadaJuntaNomeEEndereco()
+        api.Executar("INSERT INTO Pessoas (Cod_pes, Nome_pes, Tipo_pes) VALUES (15170, 'Busca15170 Ana', 0), (15171, 'Busca15170 Beto', 0)")
+        api.Executar("INSERT INTO PesEndereco (CodPes_pend, Tipo_pend, Endereco_pend, Cidade_pend, UF_pend) VALUES (15170, 0, 'Rua A', 'Campinas', 'SP'), (15171, 0, 'Rua B', 'Niteroi', 'RJ')")
+
+        Dim pessoas = JArray.Parse(api.Postar("Pessoas/BuscaAvancadaPes", "{""nome"":""busca15170"",""email"":"""",""cpf"":"""",""endereco"":"""",""cidade"":""camp"",""uf"":""SP""}"))(0)("Table").Skip(1)
+        Assert.Equal({"15170 Rua A  Campinas"}, pessoas.Select(Function(p) $"{p("Cod_pes")} {p("Endereco_pend")} {p("Cidade_pend")}"))
+    End Sub
 End Class
