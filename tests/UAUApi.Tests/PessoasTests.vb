@@ -228,4 +228,20 @@ Public Class PessoasTests
         Dim pessoas = JArray.Parse(api.Postar("Pessoas/BuscaAvancadaPes", "{""nome"":""busca15170"",""email"":"""",""cpf"":"""",""endereco"":"""",""cidade"":""camp"",""uf"":""SP""}"))(0)("Table").Skip(1)
         Assert.Equal({"15170 Rua A  Campinas"}, pessoas.Select(Function(p) $"{p("Cod_pes")} {p("Endereco_pend")} {p("Cidade_pend")}"))
     End Sub
+
+    ''' <summary>
+    ''' The main holders of sales, open or received, each once however many sales they hold; a holder of another kind is
+    ''' left out.
+    ''' </summary>
+    <Fact>
+    Public Sub PessoasTitularesDeVendasAbertasERecebidas()
+        api.Executar("INSERT INTO Pessoas (Cod_pes, Nome_pes) VALUES (15180, 'Ana 15180'), (15181, 'Beto 15181'), (15182, 'Caio 15182')")
+        api.Executar("INSERT INTO VendaClientes (Empresa_cven, Obra_CVen, Num_CVen, Cliente_CVen, Tipo_Cven) VALUES " &
+            "(15000, 'X1518', 15180, 15180, 0), (15000, 'X1518', 15181, 15180, 0), (15000, 'X1518', 15180, 15182, 1)")
+        api.Executar("INSERT INTO VendaRecClientes (Empresa_vrc, Obra_Vrc, Num_Vrc, Cliente_Vrc, Tipo_Vrc) VALUES (15000, 'X1518', 15182, 15181, 0)")
+
+        Dim pessoas = CType(JArray.Parse(api.Postar("Pessoas/ConsultarPessoasComVenda", ""))(0), JObject)("Pessoas").Skip(1).
+            Select(Function(p) CStr(p("Cod_pes"))).Where(Function(c) c.StartsWith("1518"))
+        Assert.Equal({"15180", "15181"}, pessoas)
+    End Sub
 End Class
