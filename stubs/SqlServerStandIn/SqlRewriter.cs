@@ -546,7 +546,7 @@ namespace SqlServerStandIn
                 bool one = t[i].Is("OUTER") && OneRow(t.GetRange(i + 3, close - i - 3));
                 if (one || columns != null)
                 {
-                    t = ApplyColumns(t, i, close, at, one ? null : columns);
+                    t = ApplyColumns(t, i, close, at, !one, columns);
                     i = -1; // its columns may stand before it, with the APPLYs their subquery holds
                     continue;
                 }
@@ -578,11 +578,10 @@ namespace SqlServerStandIn
 
         /// <summary>The APPLY at i (its subquery closed at close, its alias just before end) taken out of t; in the query it stands
         /// in, alias.column, and a column of the subquery named alone outside other subqueries, become (SELECT column FROM (subquery)).
-        /// Given columns, the APPLY becomes a join of json_each over as many elements as the subquery has rows, named by its alias,
-        /// column the subquery's row of that element's key, and alias.* each of the columns that columns names.</summary>
-        private static List<SqlToken> ApplyColumns(List<SqlToken> t, int i, int close, int end, Func<List<SqlToken>, List<string>> columns)
+        /// With rows, the APPLY becomes a join of json_each over as many elements as the subquery has rows, named by its alias, and
+        /// column the subquery's row of that element's key. Given columns, a subquery selecting * has the columns that columns names.</summary>
+        private static List<SqlToken> ApplyColumns(List<SqlToken> t, int i, int close, int end, bool rows, Func<List<SqlToken>, List<string>> columns)
         {
-            bool rows = columns != null;
             var query = t.GetRange(i + 3, close - i - 3);
             string alias = end > close + 1 ? t[end - 1].Text : null;
             var rowTokens = Tokenize("JOIN json_each((SELECT json_group_array(0) FROM (");
@@ -592,7 +591,7 @@ namespace SqlServerStandIn
             rowTokens.AddRange(Tokenize("ON 1 = 1"));
             if (t[i].Is("OUTER")) rowTokens.Insert(0, new SqlToken(TokenKind.Word, "LEFT"));
             var items = Arguments(query, ExpressionTypes.SelectList(query, out int from), from);
-            var all = rows && items.Any(x => x.Count > 0 && x[x.Count - 1].IsSymbol("*")) ? columns(query) : items.Select(x => ExpressionTypes.Named(x, out _)).Where(x => x != null).ToList();
+            var all = columns != null && items.Any(x => x.Count > 0 && x[x.Count - 1].IsSymbol("*")) ? columns(query) : items.Select(x => ExpressionTypes.Named(x, out _)).Where(x => x != null).ToList();
             var names = new HashSet<string>(all, StringComparer.OrdinalIgnoreCase);
             // The query the APPLY stands in: from its '(' or UNION/EXCEPT/INTERSECT (or its statement's first SELECT) to the next.
             Func<SqlToken, bool> compound = x => x.Is("UNION") || x.Is("EXCEPT") || x.Is("INTERSECT");
