@@ -21613,3 +21613,15 @@ CREATE TABLE [Sefip] (
     [ValDesoneracao_Sfp] NUMERIC(18,2),
     PRIMARY KEY ([Empresa_Sfp], [Obra_Sfp], [Mes_Sfp])
 );
+-- The structure items of a site's planned totals as managed (Ge) and as executed (Exe): the columns that the
+-- check of an item's use before deleting it reads, typed as those of EstruturaPlanTotal.
+CREATE TABLE [EstruturaPlanTotalGe] (
+    [Empresa_eptg] SMALLINT,
+    [Obra_eptg] VARCHAR(5),
+    [CodItem_eptg] VARCHAR(30)
+);
+CREATE TABLE [EstruturaPlanTotalExe] (
+    [Empresa_epte] SMALLINT,
+    [Obra_epte] VARCHAR(5),
+    [CodItem_epte] VARCHAR(30)
+);

@@ -36,4 +36,25 @@ Public Class EstruturaTests
         api.Postar("Estrutura/ExcluirEstrutura", "{""codigoEstrutura"":" & codigo & ",""sequencia"":""0""}")
         Assert.Equal(0, CInt(api.Executar($"SELECT COUNT(*) FROM Estruturas WHERE CodEstru_Est = {codigo}")))
     End Sub
+
+    ''' <summary>
+    ''' An item no structure uses is deleted; one that a site's managed planned totals use stays, and the answer names the
+    ''' site and that source.
+    ''' </summary>
+    <Fact>
+    Public Sub ItemDeEstruturaExcluidoSoSemUso()
+        api.Permitir("GECODGER")
+        api.Executar("INSERT INTO ItensDeEstrutura (Codigo_cger, Desc_cger, AtInat_cger) VALUES ('E17500', 'Pintura', 0), ('E17501', 'Reboco', 0)")
+        api.Executar("INSERT INTO Empresas (Codigo_emp, Desc_emp) VALUES (17500, 'Empresa 17500')")
+        api.Executar("INSERT INTO Obras (Empresa_obr, Cod_obr, Descr_obr) VALUES (17500, 'O1750', 'Obra 17500')")
+        api.Executar("INSERT INTO EstruturaPlanTotalGe (Empresa_eptg, Obra_eptg, CodItem_eptg) VALUES (17500, 'O1750', 'E17501')")
+
+        api.Postar("Estrutura/ExcluirItemDeEstrutura", "{""codigoItem"":""E17500""}")
+        Dim resposta = api.Cliente.PostAsync("api/v1/Estrutura/ExcluirItemDeEstrutura", New StringContent("{""codigoItem"":""E17501""}", Text.Encoding.UTF8, "application/json")).Result
+        Dim texto = resposta.Content.ReadAsStringAsync().Result
+        Assert.Equal(Net.HttpStatusCode.BadRequest, resposta.StatusCode)
+        Assert.Contains("Obra: O1750 -  Obra 17500", texto)
+        Assert.Contains("Tipo: GESTÃO", texto)
+        Assert.Equal("E17501|1", api.Executar("SELECT MIN(Codigo_cger) + '|' + CAST(COUNT(*) AS VARCHAR(3)) FROM ItensDeEstrutura WHERE Codigo_cger IN ('E17500', 'E17501')"))
+    End Sub
 End Class
