@@ -462,7 +462,6 @@ Public Class GerDiarioObra
             With ent.DefaultView
                 While Not .EOF
                     ent.Delete(CInt(.Fields(_OcorrenciaDiarioObra.ColumnNames.NumOco_odo).Value), NumeroDiario)
-                    .MoveNext()
                 End While
             End With
         Catch ex As Exception

@@ -53,7 +53,10 @@ Public Class DiarioObraTests
         Assert.Equal(0, CInt(api.Executar($"SELECT COUNT(*) FROM OcorrenciasObra WHERE Num_ocob = {numero}")))
     End Sub
 
-    ''' <summary>Occurrences put in a diary with their reasons; one is taken out by itself, then the rest at once.</summary>
+    ''' <summary>
+    ''' Occurrences put in a diary with their reasons; one is taken out by itself, then the rest at once, as are the three
+    ''' of another diary.
+    ''' </summary>
     <Fact>
     Public Sub OcorrenciasDoDiarioIncluidasEExcluidas()
         Dim ocorrencia = Function(numero As Integer) "{""numero_diario"":11072,""numero_oco"":" & numero & "}"
@@ -67,6 +70,10 @@ Public Class DiarioObraTests
 
         api.Postar("DiarioObra/ExcluirTodasOcorrenciasDiario", "{""numero_diario"":11072}")
         Assert.Equal(0, CInt(api.Executar("SELECT COUNT(*) FROM OcorrenciaDiarioObra WHERE NumDiario_odo = 11072")))
+
+        api.Executar("INSERT INTO OcorrenciaDiarioObra (NumOco_odo, NumDiario_odo, Motivo_odo) VALUES (1, 17000, 'Chuva'), (2, 17000, 'Vento'), (3, 17000, 'Greve')")
+        api.Postar("DiarioObra/ExcluirTodasOcorrenciasDiario", "{""numero_diario"":17000}")
+        Assert.Equal(0, CInt(api.Executar("SELECT COUNT(*) FROM OcorrenciaDiarioObra WHERE NumDiario_odo = 17000")))
     End Sub
 
     ''' <summary>An occurrence is told to be in a diary only when that diary holds it.</summary>
