@@ -54,4 +54,22 @@ Public Class ComposicoesTests
         api.Postar("Composicoes/AlterarInsumoComposicoesGeralPesada", pesada(3))
         Assert.Equal("3 0.2 5", valores())
     End Sub
+
+    ''' <summary>
+    ''' Compositions updated in a batch get the description and the cost type sent (upper-cased); a code sent twice is
+    ''' refused and neither copy is written.
+    ''' </summary>
+    <Fact>
+    Public Sub ComposicoesAtualizadasEmLoteMenosAsRepetidas()
+        api.Permitir("OBCOMGER")
+        api.Executar("INSERT INTO Composicoes (Cod_comp, Descr_comp, Unid_comp, Custo_comp, Status_comp) VALUES ('C16001', 'Pintura 16001', 'M2', 'D', 0), ('C16002', 'Forro 16002', 'M2', 'D', 0)")
+        Dim atualizar = Function(composicoes As String) api.Cliente.PostAsync("api/v1/Composicoes/AtualizarComposicoes", New StringContent(
+            "{""listaComposicoesAtualizar"":[" & composicoes & "]}", Text.Encoding.UTF8, "application/json")).Result.StatusCode
+
+        Assert.Equal(HttpStatusCode.OK, atualizar("{""codigo"":""C16001"",""descricao"":""Pintura acrilica 16001"",""tipoCusto"":""i""}"))
+        Assert.Equal("Pintura acrilica 16001 I", api.Executar("SELECT Descr_comp + ' ' + Custo_comp FROM Composicoes WHERE Cod_comp = 'C16001'"))
+
+        Assert.Equal(HttpStatusCode.BadRequest, atualizar("{""codigo"":""C16002"",""descricao"":""Forro A""},{""codigo"":""C16002"",""descricao"":""Forro B""}"))
+        Assert.Equal("Forro 16002", api.Executar("SELECT Descr_comp FROM Composicoes WHERE Cod_comp = 'C16002'"))
+    End Sub
 End Class
