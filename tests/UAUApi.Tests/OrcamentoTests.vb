@@ -158,4 +158,29 @@ Public Class OrcamentoTests
         Assert.Equal(30, CInt(api.Executar("SELECT SUM(Qtde_plm) FROM PlanilhaCronograma WHERE Empresa_plm = 11530")))
         Assert.Equal(0, CInt(api.Executar("SELECT COUNT(*) FROM EstruturaOrcaCronograma WHERE Empresa_eoc = 11530")))
     End Sub
+
+    ''' <summary>
+    ''' A service of an approved budget is not deleted, nor one the budget doesn't hold: each answer says why and the
+    ''' sheet line stays.
+    ''' </summary>
+    <Fact>
+    Public Sub ServicoNaoExcluidoDeOrcamentoAprovadoNemAusente()
+        For Each comando In {
+            "INSERT INTO Orcamento (Empresa_orc, Obra_orc, Cod_orc, Desc_orc) VALUES (16001, 'O1600', 1, 'Torre')",
+            "INSERT INTO OrcamentoAprov (Empresa_OrcAp, Obra_OrcAp, CodOrc_OrcAp) VALUES (16001, 'O1600', 1)",
+            "INSERT INTO Orcamento (Empresa_orc, Obra_orc, Cod_orc, Desc_orc) VALUES (16002, 'O1600', 1, 'Torre')",
+            "INSERT INTO Planilha (Empresa_pla, Obra_pla, NumOrca_pla, Serv_pla, Item_pla, Qdade_pla) VALUES (16001, 'O1600', 1, 'S1600', '01', 10), (16002, 'O1600', 1, 'S1600', '01', 10)"}
+            api.Executar(comando)
+        Next
+        Dim excluir = Function(empresa As Integer, servico As String)
+                          Dim resposta = api.Cliente.PostAsync("api/v1/Orcamento/ExcluirServicoOrcamento", New StringContent(
+                              $"{{""empresa"":{empresa},""obra"":""O1600"",""numOrcamento"":1,""item"":""01"",""servico"":""{servico}""}}", Text.Encoding.UTF8, "application/json")).Result
+                          Assert.Equal(Net.HttpStatusCode.BadRequest, resposta.StatusCode)
+                          Return resposta.Content.ReadAsStringAsync().Result
+                      End Function
+
+        Assert.Contains("aprovado", excluir(16001, "S1600"))
+        Assert.Contains("Serviço não existente", excluir(16002, "S1699"))
+        Assert.Equal(2, CInt(api.Executar("SELECT COUNT(*) FROM Planilha WHERE Empresa_pla IN (16001, 16002) AND Serv_pla = 'S1600'")))
+    End Sub
 End Class
