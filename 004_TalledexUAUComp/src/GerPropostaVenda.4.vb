@@ -72,7 +72,7 @@ Partial Public Class GerPropostaVenda
                 ' of the next gives 1 day but 1 month. The day count is used for proposal, residue
                 ' and index dates; the month count is used for installment, interest and
                 ' adjustment dates.
-                intDiasMesNovaData = DateDiff("D", DataCadProposta, dataVenda)
+                intDiasMesNovaData = DateDiff(DateInterval.Day, DataCadProposta, dataVenda)
                 intMesesMesNovaData = DateDiff(DateInterval.Month, DataCadProposta, dataVenda)
 
                 objPropostaVenda = ConsultarPropostaVendaPorChave(intNumProp)
