@@ -93,4 +93,32 @@ Public Class QuestionarioTests
 
         Assert.Equal({"true", "false", "false"}, {temRespostas(11125, "Q11125"), temRespostas(11125, "Q11126"), temRespostas(11126, "Q11125")})
     End Sub
+
+    ''' <summary>
+    ''' A questionnaire sent from the app for a service with no structure is saved, and the service's check record and its
+    ''' follow-up take the status sent (approved: the follow-up goes to 100%), with the remark.
+    ''' </summary>
+    <Fact>
+    Public Sub QuestionarioDoAppAprovaORegistroEOAcompanhamentoDoServico()
+        For Each comando In {
+            "INSERT INTO Formulario (Num_Form, Descr_Form, AtInat_form, RespObrigat_Form, Anexos_Form) VALUES (16001, 'FVS', 0, 0, 0)",
+            "INSERT INTO PergFormulario (Num_PergForm, NumForm_PergForm, Descr_PergForm, TipoResp_PergForm, TipoObjeto_PergForm, NumColunas_PergForm, Ordem_PergForm) VALUES (1, 16001, 'Prumo', 0, 0, 1, 1)",
+            "INSERT INTO ValoresResp (Num_ValResp, NumForm_ValResp, NumPerg_ValResp, Resp_ValResp, ComObs_ValResp, Ordem_ValResp, ObsObrigatorio_ValResp, Peso_ValResp, Anexos_ValResp) VALUES (1, 16001, 1, 'Ok', 0, 1, 0, 1, 0)",
+            "INSERT INTO RegistroControleServico (Num_ContServ, CodServico_ContServ, Emp_ContServ, Obra_ContServ, Aprovado_ContServ) VALUES (16001, 'S16001', 16001, 'Q1600', 0)",
+            "INSERT INTO AcompExecContrato (Empresa_aec, Contrato_aec, Cod_aec, Serv_aec, Porc_aec, Status_aec) VALUES (16001, 16001, 1, 'S16001', 40, 0)"}
+            api.Executar(comando)
+        Next
+        Dim questionario = New With {.NumForm_Quest = 16001, .Identificador_Quest = "Q16001", .DataAplica_Quest = "2024-05-02", .Novo_Quest = True,
+            .UsuarioAtual = "ANA", .ConstanteChave = "Q16001", .Perguntas_Quest = {New With {.Num_PergForm = 1, .NumForm_PergForm = 16001, .QtdeRespostas_PergForm = 1,
+                .Respostas_PergForm = {New With {.NumPergForm_Resp = 1, .NumForm_Resp = 16001, .IdentQuest_Resp = "Q16001", .NumValResp_Resp = 1,
+                    .ItemRespondido_Resp = True, .UsrCad_Resp = "ANA", .DataCad_Resp = "2024-05-02"}}}}}
+
+        api.Postar("Questionario/GravarQuestionarioAPP", JsonConvert.SerializeObject(New With {.usuario = "ANA", .empresa = 16001, .obra = "Q1600",
+            .ehnova_resposta = True, .status = 1, .Num_ContServ = 16001, .CodServico_ContServ = "S16001", .Contrato_aec = 16001, .Cod_aec = 1,
+            .questionario = questionario, .possui_estrutura = False, .anotacao = "Conferido"}))
+
+        Assert.Equal("ANA", api.Executar("SELECT UsrCad_Quest FROM Questionario WHERE Identificador_Quest = 'Q16001' AND NumForm_Quest = 16001"))
+        Assert.Equal("1 ANA Conferido", api.Executar("SELECT CAST(Aprovado_ContServ AS VARCHAR) + ' ' + UsrAlt_ContServ + ' ' + CAST(Anotacao_ContServ AS VARCHAR(20)) FROM RegistroControleServico WHERE Num_ContServ = 16001"))
+        Assert.Equal("100 1", api.Executar("SELECT CAST(Porc_aec AS VARCHAR) + ' ' + CAST(Status_aec AS VARCHAR) FROM AcompExecContrato WHERE Empresa_aec = 16001"))
+    End Sub
 End Class
