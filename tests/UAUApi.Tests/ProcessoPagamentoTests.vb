@@ -51,4 +51,23 @@ Public Class ProcessoPagamentoTests
         Assert.Equal("true", api.Postar("ProcessoPagamento/AlterarProcessoPagamentoDepartamento", "{""codigo_empresa"":11100,""codigo_obra"":""P1110"",""numero_processo"":1,""codigo_departamento"":""D2""}"))
         Assert.Equal("D2", api.Executar("SELECT CodDepartamento_ProcPar FROM DadosProcParam WHERE Empresa_ProcPar = 11100"))
     End Sub
+
+    ''' <summary>
+    ''' Installments sent to approve their value get the V mark (D becomes DV) with who approved; those sent not to approve
+    ''' lose it (QV becomes Q).
+    ''' </summary>
+    <Fact>
+    Public Sub ValorDasParcelasAprovadoEDesaprovado()
+        api.Permitir("FIV")
+        api.Executar("INSERT INTO Empresas (Codigo_emp, Desc_emp) VALUES (16001, 'Dezesseis mil')")
+        api.Executar("INSERT INTO Dados_Proc (Empresa_proc, Obra_Proc, Num_Proc, TipoDoc_Proc, Contrato_Proc) VALUES (16001, 'V1600', 1, 1, 0)")
+        api.Executar("INSERT INTO Parc_Proc (Empresa_proc, Obra_Proc, Num_Proc, NumParc_Proc, StatusParc_proc, ValorParc_Proc, AcrescParc_Proc, DescParc_Proc, Conf_Proc) VALUES " &
+                     "(16001, 'V1600', 1, 1, 0, 1000, 0, 0, 'D'), (16001, 'V1600', 1, 2, 0, 1000, 0, 0, 'QV')")
+        Dim parcela = Function(numero As Integer, aprovar As Boolean) New With {.codigoEmpresaValue = 16001, .codigoObraValue = "V1600", .numeroProcessoValue = 1,
+            .numeroParcelaValue = numero, .confirmarAprovacaoValue = aprovar, .codigoDepartamentoValue = ""}
+
+        api.Postar("ProcessoPagamento/AlterarProcessoPagamentoV", Newtonsoft.Json.JsonConvert.SerializeObject(New With {.processospagamentos_a_aprovar = {parcela(1, True), parcela(2, False)}}))
+
+        Assert.Equal({"1 DV", "2 Q"}, From numero In {1, 2} Select $"{numero} {api.Executar($"SELECT Conf_Proc FROM Parc_Proc WHERE Empresa_proc = 16001 AND NumParc_Proc = {numero}")}")
+    End Sub
 End Class
