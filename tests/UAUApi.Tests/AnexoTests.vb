@@ -47,4 +47,23 @@ Public Class AnexoTests
         Assert.Equal(0, CInt(api.Executar("SELECT COUNT(*) FROM ArquivoVinculado WHERE Identificador_arq = 'PESSOAS 11130'")))
         Assert.Equal(1, CInt(api.Executar("SELECT COUNT(*) FROM ArquivoVinculado WHERE Identificador_arq = 'PESSOAS 11131'")))
     End Sub
+
+    ''' <summary>
+    ''' A public comment on a person is stored under the person's key with the user and text; a private one for a user who
+    ''' doesn't exist is refused and not stored.
+    ''' </summary>
+    <Fact>
+    Public Sub ComentarioDaPessoaGravadoEPrivadoDeUsuarioInexistenteRecusado()
+        api.Executar("INSERT INTO Usuarios (Login_usr, Nome_usr) VALUES ('U16001', 'Dora')")
+        api.Executar("INSERT INTO Pessoas (Cod_pes, Nome_pes) VALUES (16001, 'Elisa')")
+        Dim comentar = Function(tipo As Integer, privados As String) api.Cliente.PostAsync("api/v1/Anexo/GravarComentarioAnexo", New StringContent(
+            "{""Chave"":""pessoa"",""Campos"":""16001"",""Usuario"":""U16001"",""Comentario"":""Visita " & tipo & """,""TipoComentario"":""" & tipo & """" & privados & "}",
+            Encoding.UTF8, "application/json")).Result.StatusCode
+
+        Assert.Equal(Net.HttpStatusCode.OK, comentar(0, ""))
+        Assert.Equal("U16001 0 Visita 0", api.Executar("SELECT User_Com + ' ' + CAST(Tipo_Com AS VARCHAR) + ' ' + CAST(Comentario_Com AS NVARCHAR(20)) FROM Comentario WHERE NumDoc_Com = 'PESSOAS 16001'"))
+
+        Assert.Equal(Net.HttpStatusCode.BadRequest, comentar(1, ",""UsuarioPrivado"":[{""Login_usr"":""N16001""}]"))
+        Assert.Equal(1, CInt(api.Executar("SELECT COUNT(*) FROM Comentario WHERE NumDoc_Com = 'PESSOAS 16001'")))
+    End Sub
 End Class
