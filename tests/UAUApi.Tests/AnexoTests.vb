@@ -66,4 +66,24 @@ Public Class AnexoTests
         Assert.Equal(Net.HttpStatusCode.BadRequest, comentar(1, ",""UsuarioPrivado"":[{""Login_usr"":""N16001""}]"))
         Assert.Equal(1, CInt(api.Executar("SELECT COUNT(*) FROM Comentario WHERE NumDoc_Com = 'PESSOAS 16001'")))
     End Sub
+
+    ''' <summary>
+    ''' Updating the links of a key marks the comment bit (1) on its record's attachment column while a comment of the key is
+    ''' stored, and clears it once there is none.
+    ''' </summary>
+    <Fact>
+    Public Sub VinculoDeComentarioMarcadoEDesmarcadoNoRegistro()
+        api.Executar("INSERT INTO AnexoChaveVinculo (Constante_acv, Tabela_acv, CampoAnexo_acv, CampoEmpresa_acv, Chave_acv) VALUES ('COMPOSICOES', 'Composicoes', 'Anexos_comp', '', 'Cod_comp')")
+        api.Executar("INSERT INTO Composicoes (Cod_comp, Descr_comp, Unid_comp, Anexos_comp) VALUES ('C16003', 'Laje 16003', 'M2', 4)")
+        api.Executar("INSERT INTO Comentario (NumDoc_Com, User_Com, DataHora_Com, Tipo_Com, UsrLogin_Com, CodGrupo_Com, Comentario_Com, Excluido_Com) VALUES ('COMPOSICOES C16003', 'ANA', '2024-05-02', 0, '', '', 'Ver', 0)")
+        Dim atualizar = Sub() api.Postar("Anexo/AtualizarVinculos", "{""tipo_anexo"":1,""chave"":""COMPOSICOES C16003"",""separarchave_empresa"":false,""pode_executar"":true}")
+        Dim anexos = Function() CInt(api.Executar("SELECT Anexos_comp FROM Composicoes WHERE Cod_comp = 'C16003'"))
+
+        atualizar()
+        Assert.Equal(5, anexos())
+
+        api.Executar("DELETE FROM Comentario WHERE NumDoc_Com = 'COMPOSICOES C16003'")
+        atualizar()
+        Assert.Equal(4, anexos())
+    End Sub
 End Class
