@@ -928,7 +928,7 @@ Public Class GerTipoVencimento
                     Return 1
                 End If
 
-                intResultadoDiferencaDatas = DateDiff("d", dtmDataInicial, dtmDataFinal)
+                intResultadoDiferencaDatas = DateDiff(DateInterval.Day, dtmDataInicial, dtmDataFinal)
             End While
 
             Return IIf(intResultadoDiferencaDatas <= 0, intContador, intContador + 1)
