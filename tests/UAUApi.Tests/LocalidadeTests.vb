@@ -33,4 +33,18 @@ Public Class LocalidadeTests
 
         Assert.Equal({"11230000 Centro 11230", "11230001 Centro 11230"}, linhas.Select(Function(l) $"{l("CEP_Logr")} {l("Desc_brr")}").OrderBy(Function(l) l))
     End Sub
+
+    ''' <summary>
+    ''' The cities of a state whose name matches the pattern given, and the districts of one city.
+    ''' </summary>
+    <Fact>
+    Public Sub CidadesDoEstadoPeloNomeEBairrosDaCidade()
+        api.Executar("INSERT INTO Cidades (Num_cid, Desc_cid, DescUF_cid) VALUES (16001, 'Curitiba 16001', 'Z16'), (16002, 'Cascavel 16002', 'Z16'), (16003, 'Curvelo 16003', 'Y16')")
+        api.Executar("INSERT INTO Bairro (Num_brr, NumCid_brr, Desc_brr) VALUES (16001, 16001, 'Batel 16001'), (16002, 16001, 'Centro 16001'), (16003, 16002, 'Centro 16002')")
+        Dim nomes = Function(rota As String, json As String, tabela As String, coluna As String) _
+            JArray.Parse(api.Postar("Localidade/" & rota, json))(0)(tabela).Skip(1).Select(Function(l) CStr(l(coluna))).OrderBy(Function(n) n).ToList()
+
+        Assert.Equal({"Curitiba 16001"}, nomes("ConsultarCidades", "{""estado"":""Z16"",""cidade"":""Cu%"",""nacao"":""""}", "Cidades", "Desc_cid"))
+        Assert.Equal({"Batel 16001", "Centro 16001"}, nomes("ConsultarBairro", "{""num_cid"":16001}", "Bairro", "Desc_brr"))
+    End Sub
 End Class
