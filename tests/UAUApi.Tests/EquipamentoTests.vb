@@ -56,4 +56,16 @@ Public Class EquipamentoTests
 
         Assert.Equal({"E1124 Etanol 11240", "G1124 Gasolina 11240"}, linhas.Select(Function(l) $"{l("CodTComb_Cequ")} {l("Descricao_TComb")}").OrderBy(Function(l) l))
     End Sub
+
+    ''' <summary>The assets of a company's work that are pieces of equipment, with the work's name; assets that aren't are left out.</summary>
+    <Fact>
+    Public Sub PatrimoniosDaObraQueSaoEquipamentos()
+        api.Executar("INSERT INTO Empresas (Codigo_emp, Desc_emp) VALUES (16002, 'Dezesseis mil e dois')")
+        api.Executar("INSERT INTO Obras (Empresa_obr, Cod_obr, Descr_obr) VALUES (16002, 'E1600', 'Ponte 16002'), (16002, 'E1601', 'Tunel 16002')")
+        api.Executar("INSERT INTO Patrimonio (Num_Pat, Empresa_Pat, Obra_Pat, CodPat_Pat) VALUES (16001, 16002, 'E1600', 'RETRO'), (16002, 16002, 'E1600', 'MESA'), (16003, 16002, 'E1601', 'GRUA')")
+        api.Executar("INSERT INTO Equipamento (NumPat_Equ, TipoControle_Equ) VALUES (16001, 0), (16003, 0)")
+
+        Dim linhas = Newtonsoft.Json.Linq.JArray.Parse(api.Postar("Equipamento/ConsultarPatrimonioEquipamentoPorEmpresaEObra", "{""codigo_empresa"":16002,""codigo_obra"":""E1600""}"))(0)("Patrimonio").Skip(1)
+        Assert.Equal({"RETRO Ponte 16002"}, linhas.Select(Function(l) $"{l("CodPat_Pat")} {l("Descr_obr")}"))
+    End Sub
 End Class
