@@ -72,4 +72,13 @@ Public Class ComposicoesTests
         Assert.Equal(HttpStatusCode.BadRequest, atualizar("{""codigo"":""C16002"",""descricao"":""Forro A""},{""codigo"":""C16002"",""descricao"":""Forro B""}"))
         Assert.Equal("Forro 16002", api.Executar("SELECT Descr_comp FROM Composicoes WHERE Cod_comp = 'C16002'"))
     End Sub
+
+    ''' <summary>The inputs of a composition with their coefficients; those of another composition are left out.</summary>
+    <Fact>
+    Public Sub InsumosDaComposicaoComSeusCoeficientes()
+        api.Executar("INSERT INTO CompInsGeral (Comp_cins, Ins_cins, Coef_cins, Preco_cins, Unid_cins) VALUES ('C16004', 'I16001', 2, 10, 'SC'), ('C16004', 'I16002', 0.5, 4, 'KG'), ('C16005', 'I16003', 1, 1, 'UN')")
+
+        Dim linhas = Newtonsoft.Json.Linq.JArray.Parse(api.Postar("Composicoes/ConsultarInsumosDaComposicao", "{""codigo"":""C16004""}")).Skip(1)
+        Assert.Equal({"I16001 2", "I16002 0.5"}, linhas.Select(Function(l) $"{l("Ins_cins")} {CDbl(l("Coef_cins")).ToString(Globalization.CultureInfo.InvariantCulture)}").OrderBy(Function(t) t))
+    End Sub
 End Class
