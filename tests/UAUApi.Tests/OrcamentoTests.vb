@@ -183,4 +183,17 @@ Public Class OrcamentoTests
         Assert.Contains("Serviço não existente", excluir(16002, "S1699"))
         Assert.Equal(2, CInt(api.Executar("SELECT COUNT(*) FROM Planilha WHERE Empresa_pla IN (16001, 16002) AND Serv_pla = 'S1600'")))
     End Sub
+
+    ''' <summary>
+    ''' The services of a budget (its item lines left out) each with the quantity followed up so far, summed over its
+    ''' follow-up entries.
+    ''' </summary>
+    <Fact>
+    Public Sub ServicosDoOrcamentoComAQuantidadeAcompanhada()
+        api.Executar("INSERT INTO Planilha (Empresa_pla, Obra_pla, NumOrca_pla, Serv_pla, Item_pla, Qdade_pla) VALUES (16003, 'O1603', 1, '-1', '01', 0), (16003, 'O1603', 1, 'S1603', '01.01', 10), (16003, 'O1603', 1, 'S1604', '01.02', 4)")
+        api.Executar("INSERT INTO PlanilhaAcServico (Empresa_pas, Obra_pas, NumOrca_pas, Serv_pas, Item_pas, Num_pas, Qtde_pas) VALUES (16003, 'O1603', 1, 'S1603', '01.01', 1, 3), (16003, 'O1603', 1, 'S1603', '01.01', 2, 2)")
+
+        Dim linhas = Linq.JArray.Parse(api.Postar("Orcamento/ConsultarServicoOrcamentoPorOrcamento", "{""empresa"":16003,""obra"":""O1603"",""numOrcamento"":1,""tipoItem"":1}")).Skip(1)
+        Assert.Equal({"S1603 5", "S1604 0"}, linhas.Select(Function(l) $"{l("Serv_pla")} {CInt(l("QtdeAcomp"))}"))
+    End Sub
 End Class
