@@ -91,15 +91,15 @@ Public Class CaixaObraTests
     ''' <summary>A supplier's total balance at a work counts every cash entry, whatever its date: credits less debits.</summary>
     <Fact>
     Public Sub SaldoTotalDoFornecedorSomaTodosOsLancamentos()
-        api.Executar("INSERT INTO Empresas (Codigo_emp, Desc_emp) VALUES (16001, 'Dezesseis mil')")
-        api.Executar("INSERT INTO Obras (Empresa_obr, Cod_obr, Descr_obr) VALUES (16001, 'CX16', 'Galpao')")
-        api.Executar("INSERT INTO Pessoas (Cod_pes, Nome_pes) VALUES (16001, 'Fornecedor 16001')")
-        api.Executar("INSERT INTO InsumosGeral (Cod_ins, Descr_ins) VALUES ('CX16001', 'Areia')")
+        api.Executar("INSERT INTO Empresas (Codigo_emp, Desc_emp) VALUES (16010, 'Dezesseis mil')")
+        api.Executar("INSERT INTO Obras (Empresa_obr, Cod_obr, Descr_obr) VALUES (16010, 'CX16', 'Galpao')")
+        api.Executar("INSERT INTO Pessoas (Cod_pes, Nome_pes) VALUES (16010, 'Fornecedor 16010')")
+        api.Executar("INSERT INTO InsumosGeral (Cod_ins, Descr_ins) VALUES ('CX16010', 'Areia')")
         For Each lancamento In {"C"",""Quantidade"":2,""Preco"":50,""DataPagamento"":""2024-03-10", "D"",""Quantidade"":1,""Preco"":7,""DataPagamento"":""2025-08-02"}
-            api.Postar("CaixaObra/GravarLancamentoCaixaObra", "{""CodigoPessoa"":16001,""CodigoEmpresa"":16001,""CodigoObra"":""CX16"",""CodigoInsumo"":""CX16001"",""Usuario"":""ROOT"",""Tipo"":""" & lancamento & """}")
+            api.Postar("CaixaObra/GravarLancamentoCaixaObra", "{""CodigoPessoa"":16010,""CodigoEmpresa"":16010,""CodigoObra"":""CX16"",""CodigoInsumo"":""CX16010"",""Usuario"":""ROOT"",""Tipo"":""" & lancamento & """}")
         Next
 
-        Dim saldo = api.Postar("CaixaObra/RetornarSaldoTotalFornecedor", "{""Fornecedor"":16001,""CodigoEmpresa"":16001,""CodigoObra"":""CX16""}")
+        Dim saldo = api.Postar("CaixaObra/RetornarSaldoTotalFornecedor", "{""Fornecedor"":16010,""CodigoEmpresa"":16010,""CodigoObra"":""CX16""}")
         Assert.Equal(93.0, Double.Parse(saldo, CultureInfo.InvariantCulture))
     End Sub
 End Class

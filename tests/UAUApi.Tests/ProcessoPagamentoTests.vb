@@ -59,15 +59,15 @@ Public Class ProcessoPagamentoTests
     <Fact>
     Public Sub ValorDasParcelasAprovadoEDesaprovado()
         api.Permitir("FIV")
-        api.Executar("INSERT INTO Empresas (Codigo_emp, Desc_emp) VALUES (16001, 'Dezesseis mil')")
-        api.Executar("INSERT INTO Dados_Proc (Empresa_proc, Obra_Proc, Num_Proc, TipoDoc_Proc, Contrato_Proc) VALUES (16001, 'V1600', 1, 1, 0)")
+        api.Executar("INSERT INTO Empresas (Codigo_emp, Desc_emp) VALUES (16020, 'Dezesseis mil')")
+        api.Executar("INSERT INTO Dados_Proc (Empresa_proc, Obra_Proc, Num_Proc, TipoDoc_Proc, Contrato_Proc) VALUES (16020, 'V1600', 1, 1, 0)")
         api.Executar("INSERT INTO Parc_Proc (Empresa_proc, Obra_Proc, Num_Proc, NumParc_Proc, StatusParc_proc, ValorParc_Proc, AcrescParc_Proc, DescParc_Proc, Conf_Proc) VALUES " &
-                     "(16001, 'V1600', 1, 1, 0, 1000, 0, 0, 'D'), (16001, 'V1600', 1, 2, 0, 1000, 0, 0, 'QV')")
-        Dim parcela = Function(numero As Integer, aprovar As Boolean) New With {.codigoEmpresaValue = 16001, .codigoObraValue = "V1600", .numeroProcessoValue = 1,
+                     "(16020, 'V1600', 1, 1, 0, 1000, 0, 0, 'D'), (16020, 'V1600', 1, 2, 0, 1000, 0, 0, 'QV')")
+        Dim parcela = Function(numero As Integer, aprovar As Boolean) New With {.codigoEmpresaValue = 16020, .codigoObraValue = "V1600", .numeroProcessoValue = 1,
             .numeroParcelaValue = numero, .confirmarAprovacaoValue = aprovar, .codigoDepartamentoValue = ""}
 
         api.Postar("ProcessoPagamento/AlterarProcessoPagamentoV", Newtonsoft.Json.JsonConvert.SerializeObject(New With {.processospagamentos_a_aprovar = {parcela(1, True), parcela(2, False)}}))
 
-        Assert.Equal({"1 DV", "2 Q"}, From numero In {1, 2} Select $"{numero} {api.Executar($"SELECT Conf_Proc FROM Parc_Proc WHERE Empresa_proc = 16001 AND NumParc_Proc = {numero}")}")
+        Assert.Equal({"1 DV", "2 Q"}, From numero In {1, 2} Select $"{numero} {api.Executar($"SELECT Conf_Proc FROM Parc_Proc WHERE Empresa_proc = 16020 AND NumParc_Proc = {numero}")}")
     End Sub
 End Class
