@@ -86,4 +86,19 @@ Public Class AnexoTests
         atualizar()
         Assert.Equal(4, anexos())
     End Sub
+
+    ''' <summary>
+    ''' The comments of a key that aren't deleted, narrowed to a company and a kind when given: listed with their text, and
+    ''' counted.
+    ''' </summary>
+    <Fact>
+    Public Sub ComentariosDaChaveFiltradosPorEmpresaETipo()
+        api.Executar("INSERT INTO Comentario (NumDoc_Com, User_Com, DataHora_Com, Tipo_Com, UsrLogin_Com, CodGrupo_Com, Empresa_Com, Comentario_Com, Excluido_Com) VALUES " &
+                     "('PESSOAS 16005', 'ANA', '2024-05-01', 0, '', '', 3, 'A', 0), ('PESSOAS 16005', 'ANA', '2024-05-02', 1, '', '', 3, 'B', 0), " &
+                     "('PESSOAS 16005', 'ANA', '2024-05-03', 0, '', '', 4, 'C', 0), ('PESSOAS 16005', 'ANA', '2024-05-04', 0, '', '', 3, 'D', 1)")
+
+        Dim lista = JArray.Parse(api.Postar("Anexo/ConsultarComentariosPorConstante", "{""constante"":""PESSOAS 16005"",""empresa"":""3"",""tipo_comentario"":0}"))
+        Assert.Equal({"A ANA"}, lista.Select(Function(c) $"{c("Comentario")} {c("Usuario")}"))
+        Assert.Equal("3", api.Postar("Anexo/QuantidadeComentariosPorConstante", "{""constante"":""PESSOAS 16005"",""empresa"":"""",""tipo_comentario"":-1}"))
+    End Sub
 End Class
