@@ -102,4 +102,19 @@ Public Class CaixaObraTests
         Dim saldo = api.Postar("CaixaObra/RetornarSaldoTotalFornecedor", "{""Fornecedor"":16010,""CodigoEmpresa"":16010,""CodigoObra"":""CX16""}")
         Assert.Equal(93.0, Double.Parse(saldo, CultureInfo.InvariantCulture))
     End Sub
+
+    ''' <summary>A supplier's statement of a work's cash in a period: the entries paid in it, each with its total and input.</summary>
+    <Fact>
+    Public Sub ExtratoDoFornecedorTrazOsLancamentosDoPeriodo()
+        api.Executar("INSERT INTO Empresas (Codigo_emp, Desc_emp) VALUES (16011, 'Dezesseis mil e onze')")
+        api.Executar("INSERT INTO Obras (Empresa_obr, Cod_obr, Descr_obr) VALUES (16011, 'CX17', 'Galpao')")
+        api.Executar("INSERT INTO Pessoas (Cod_pes, Nome_pes) VALUES (16011, 'Fornecedor 16011')")
+        api.Executar("INSERT INTO InsumosGeral (Cod_ins, Descr_ins) VALUES ('CX16011', 'Brita')")
+        For Each lancamento In {"C"",""Quantidade"":3,""Preco"":20,""DataPagamento"":""2024-03-10", "D"",""Quantidade"":1,""Preco"":7,""DataPagamento"":""2024-04-02"}
+            api.Postar("CaixaObra/GravarLancamentoCaixaObra", "{""CodigoPessoa"":16011,""CodigoEmpresa"":16011,""CodigoObra"":""CX17"",""CodigoInsumo"":""CX16011"",""Usuario"":""ROOT"",""Tipo"":""" & lancamento & """}")
+        Next
+
+        Dim linhas = JArray.Parse(api.Postar("CaixaObra/ConsultarExtratoCaixaObra", "{""Empresa"":16011,""Obra"":""CX17"",""CodigoPessoa"":16011,""PeriodoInicial"":""2024-03-01"",""PeriodoFinal"":""2024-03-31""}"))
+        Assert.Equal({"C 60 Brita"}, linhas.Select(Function(l) $"{l("Tipo")} {CDec(l("Total"))} {l("Insumo")}"))
+    End Sub
 End Class
