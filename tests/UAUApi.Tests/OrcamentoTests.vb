@@ -196,4 +196,18 @@ Public Class OrcamentoTests
         Dim linhas = Linq.JArray.Parse(api.Postar("Orcamento/ConsultarServicoOrcamentoPorOrcamento", "{""empresa"":16003,""obra"":""O1603"",""numOrcamento"":1,""tipoItem"":1}")).Skip(1)
         Assert.Equal({"S1603 5", "S1604 0"}, linhas.Select(Function(l) $"{l("Serv_pla")} {CInt(l("QtdeAcomp"))}"))
     End Sub
+
+    ''' <summary>
+    ''' The structure lines of one budget service, in sequence, each with the quantity followed up on that line; another
+    ''' service's lines are left out.
+    ''' </summary>
+    <Fact>
+    Public Sub EstruturaDoServicoComAQuantidadeAcompanhadaPorLinha()
+        api.Executar("INSERT INTO EstruturaOrca (Empresa_eo, Obra_eo, NumOrca_eo, Item_eo, Serv_eo, Sequencia_eo, Qtde_eo) VALUES " &
+                     "(16004, 'O1604', 1, '01', 'S1605', '1.1', 3), (16004, 'O1604', 1, '01', 'S1605', '1', 5), (16004, 'O1604', 1, '02', 'S1606', '1', 1)")
+        api.Executar("INSERT INTO PlanilhaAcServico (Empresa_pas, Obra_pas, NumOrca_pas, Serv_pas, Item_pas, Num_pas, Qtde_pas, Sequencia_pas) VALUES (16004, 'O1604', 1, 'S1605', '01', 1, 2, '1.1')")
+
+        Dim linhas = Linq.JArray.Parse(api.Postar("Orcamento/ConsultarEstruturaOrcaPorServico", "{""empresa"":16004,""obra"":""O1604"",""numOrcamento"":1,""item"":""01"",""servico"":""S1605""}")).Skip(1)
+        Assert.Equal({"1 0", "1.1 2"}, linhas.Select(Function(l) $"{l("Sequencia_eo")} {CInt(l("QtdeAcomp"))}"))
+    End Sub
 End Class
