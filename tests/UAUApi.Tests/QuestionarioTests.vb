@@ -139,4 +139,18 @@ Public Class QuestionarioTests
         Assert.Equal("BIA Pintura", $"{lido("Usuario")} {pergunta("Pergunta")}")
         Assert.Equal({"1 3"}, pergunta("Respostas").Select(Function(r) $"{r("NumeroValorResposta")} {CDec(r("PesoResposta"))}"))
     End Sub
+
+    ''' <summary>
+    ''' The survey forms of a screen, each told answered when a questionnaire of the given identifier is stored for it;
+    ''' another screen's form is left out.
+    ''' </summary>
+    <Fact>
+    Public Sub FormulariosDaTelaComOJaRespondido()
+        api.Executar("INSERT INTO Formulario (Num_Form, Descr_Form, AtInat_form, RespObrigat_Form, Anexos_Form) VALUES (16003, 'Satisfacao', 0, 0, 0), (16004, 'Atendimento', 0, 0, 0), (16005, 'Outra', 0, 0, 0)")
+        api.Executar("INSERT INTO FormTipoPesq (NumForm_ftp, CodFrm_ftp) VALUES (16003, 'TELA16'), (16004, 'TELA16'), (16005, 'TELA17')")
+        api.Executar("INSERT INTO Questionario (NumForm_Quest, Identificador_Quest) VALUES (16003, 'P16003'), (16004, 'P16004')")
+
+        Dim linhas = JArray.Parse(api.Postar("Questionario/ConsultarFormularioPesquisa", "{""nometela_questionario"":""TELA16"",""identificador_questionario"":""P16003""}"))(0).First.First.Skip(1)
+        Assert.Equal({"16003 1", "16004 0"}, linhas.Select(Function(l) $"{l("Num_Form")} {l("Respondido")}"))
+    End Sub
 End Class
