@@ -67,13 +67,17 @@ Public Class AnexoTests
         Assert.Equal(1, CInt(api.Executar("SELECT COUNT(*) FROM Comentario WHERE NumDoc_Com = 'PESSOAS 16001'")))
     End Sub
 
+    ''' <summary>The attachment link of compositions both tests below use, put in by whichever runs first.</summary>
+    Private Const VinculoComposicoes = "INSERT INTO AnexoChaveVinculo (Constante_acv, Tabela_acv, CampoAnexo_acv, CampoEmpresa_acv, Chave_acv) " &
+        "SELECT 'COMPOSICOES', 'Composicoes', 'Anexos_comp', '', 'Cod_comp' WHERE NOT EXISTS (SELECT 1 FROM AnexoChaveVinculo WHERE Constante_acv = 'COMPOSICOES')"
+
     ''' <summary>
     ''' Updating the links of a key marks the comment bit (1) on its record's attachment column while a comment of the key is
     ''' stored, and clears it once there is none.
     ''' </summary>
     <Fact>
     Public Sub VinculoDeComentarioMarcadoEDesmarcadoNoRegistro()
-        api.Executar("INSERT INTO AnexoChaveVinculo (Constante_acv, Tabela_acv, CampoAnexo_acv, CampoEmpresa_acv, Chave_acv) VALUES ('COMPOSICOES', 'Composicoes', 'Anexos_comp', '', 'Cod_comp')")
+        api.Executar(VinculoComposicoes)
         api.Executar("INSERT INTO Composicoes (Cod_comp, Descr_comp, Unid_comp, Anexos_comp) VALUES ('C16003', 'Laje 16003', 'M2', 4)")
         api.Executar("INSERT INTO Comentario (NumDoc_Com, User_Com, DataHora_Com, Tipo_Com, UsrLogin_Com, CodGrupo_Com, Comentario_Com, Excluido_Com) VALUES ('COMPOSICOES C16003', 'ANA', '2024-05-02', 0, '', '', 'Ver', 0)")
         Dim atualizar = Sub() api.Postar("Anexo/AtualizarVinculos", "{""tipo_anexo"":1,""chave"":""COMPOSICOES C16003"",""separarchave_empresa"":false,""pode_executar"":true}")
@@ -100,5 +104,15 @@ Public Class AnexoTests
         Dim lista = JArray.Parse(api.Postar("Anexo/ConsultarComentariosPorConstante", "{""constante"":""PESSOAS 16005"",""empresa"":""3"",""tipo_comentario"":0}"))
         Assert.Equal({"A ANA"}, lista.Select(Function(c) $"{c("Comentario")} {c("Usuario")}"))
         Assert.Equal("3", api.Postar("Anexo/QuantidadeComentariosPorConstante", "{""constante"":""PESSOAS 16005"",""empresa"":"""",""tipo_comentario"":-1}"))
+    End Sub
+
+    ''' <summary>A key is told to exist only when its record is stored in the table its constant is linked to.</summary>
+    <Fact>
+    Public Sub RegistroDaChaveExisteSoNaTabelaVinculada()
+        api.Executar(VinculoComposicoes)
+        api.Executar("INSERT INTO Composicoes (Cod_comp, Descr_comp, Unid_comp) VALUES ('C16006', 'Piso 16006', 'M2')")
+        Dim existe = Function(chave As String) api.Postar("Anexo/VerificarExistenciaRegistro", "{""chave"":""" & chave & """,""separarchave_empresa"":false}")
+
+        Assert.Equal({"true", "false"}, {existe("COMPOSICOES C16006"), existe("COMPOSICOES C16099")})
     End Sub
 End Class
