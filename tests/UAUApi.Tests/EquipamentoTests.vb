@@ -68,4 +68,20 @@ Public Class EquipamentoTests
         Dim linhas = Newtonsoft.Json.Linq.JArray.Parse(api.Postar("Equipamento/ConsultarPatrimonioEquipamentoPorEmpresaEObra", "{""codigo_empresa"":16002,""codigo_obra"":""E1600""}"))(0)("Patrimonio").Skip(1)
         Assert.Equal({"RETRO Ponte 16002"}, linhas.Select(Function(l) $"{l("CodPat_Pat")} {l("Descr_obr")}"))
     End Sub
+
+    ''' <summary>
+    ''' A work's equipment assets found by a part of their complement, among those whose status is 3, 4 or 7: one of another
+    ''' status, one that isn't equipment and one of another complement are left out.
+    ''' </summary>
+    <Fact>
+    Public Sub PatrimoniosEquipamentoDaObraPelaDescricao()
+        api.Executar("INSERT INTO Empresas (Codigo_emp, Desc_emp) VALUES (16003, 'Dezesseis mil e tres')")
+        api.Executar("INSERT INTO Obras (Empresa_obr, Cod_obr, Descr_obr) VALUES (16003, 'E1602', 'Estrada 16003')")
+        api.Executar("INSERT INTO Patrimonio (Num_Pat, Empresa_Pat, Obra_Pat, CodPat_Pat, Status_Pat, Complemento_Pat) VALUES " &
+                     "(16011, 16003, 'E1602', 'T1', 3, 'Trator azul'), (16012, 16003, 'E1602', 'T2', 5, 'Trator velho'), (16013, 16003, 'E1602', 'T3', 4, 'Trator'), (16014, 16003, 'E1602', 'C1', 7, 'Caminhao')")
+        api.Executar("INSERT INTO Equipamento (NumPat_Equ, TipoControle_Equ) VALUES (16011, 0), (16012, 0), (16014, 0)")
+
+        Dim linhas = Newtonsoft.Json.Linq.JArray.Parse(api.Postar("Equipamento/ConsultarPatrimonioPorEmpresaObraEDescricao", "{""codigo_empresa"":16003,""codigo_obra"":""E1602"",""descricao"":""Trator""}"))(0)("Patrimonio").Skip(1)
+        Assert.Equal({"T1"}, linhas.Select(Function(l) CStr(l("CodPat_Pat"))))
+    End Sub
 End Class
