@@ -210,4 +210,18 @@ Public Class OrcamentoTests
         Dim linhas = Linq.JArray.Parse(api.Postar("Orcamento/ConsultarEstruturaOrcaPorServico", "{""empresa"":16004,""obra"":""O1604"",""numOrcamento"":1,""item"":""01"",""servico"":""S1605""}")).Skip(1)
         Assert.Equal({"1 0", "1.1 2"}, linhas.Select(Function(l) $"{l("Sequencia_eo")} {CInt(l("QtdeAcomp"))}"))
     End Sub
+
+    ''' <summary>
+    ''' The budget services not yet integrated that carry an external integration code; integrated ones, ones with no code
+    ''' and item lines are left out.
+    ''' </summary>
+    <Fact>
+    Public Sub ServicosOrcadosDesintegradosComCodigoExterno()
+        api.Executar("INSERT INTO Planilha (Empresa_pla, Obra_pla, NumOrca_pla, Serv_pla, Item_pla, Qdade_pla, CivilPes_pla, Integrado_pla, CodExternoInteg_pla) VALUES " &
+                     "(16005, 'O1605', 1, 'S1', '01.01', 1, 0, 0, 'X16001'), (16005, 'O1605', 1, 'S2', '01.02', 1, 0, 1, 'X16002'), " &
+                     "(16005, 'O1605', 1, 'S3', '01.03', 1, 0, 0, NULL), (16005, 'O1605', 1, '-1', '01', 0, 0, 0, 'X16004')")
+
+        Dim linhas = Linq.JArray.Parse(api.Postar("Orcamento/ConsultarServicoOrcadoDesintegrado", "{""empresa"":16005,""obra"":""O1605"",""numOrcamento"":1}"))
+        Assert.Equal({"S1"}, linhas.Select(Function(l) CStr(l("Serv_pla"))))
+    End Sub
 End Class
