@@ -483,7 +483,7 @@ Partial Public Class GerCalculoFolha
 
                         ' Inclusive day count over a 30-day month. For example, a clipped leave
                         ' from 1 March to 29 May is 31 + 30 + 29 = 90 days, giving 3.0.
-                        QtdeAfast = (DateDiff("d", dataInicio, dataFim) + 1) / 30
+                        QtdeAfast = (DateDiff(DateInterval.Day, dataInicio, dataFim) + 1) / 30
 
                         If QtdeAfast > 0 Then
                             QtdeAfast = ArredN(QtdeAfast, 1)

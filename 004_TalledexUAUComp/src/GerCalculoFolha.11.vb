@@ -16,7 +16,7 @@ Partial Public Class GerCalculoFolha
             ' difference counts, not the day. The +1 makes the count include both ends: the same
             ' month gives 1 and consecutive months give 2. Nothing here limits the result to 12,
             ' so a span longer than a year gives more than twelve twelfths.
-            Dim AvosAcumulados As Double = DateDiff("M", MetodosGerais.RetornaInicioFimMes(Enumeradores.TipoDataRetorno.InicioMes, DataInicio),
+            Dim AvosAcumulados As Double = DateDiff(DateInterval.Month, MetodosGerais.RetornaInicioFimMes(Enumeradores.TipoDataRetorno.InicioMes, DataInicio),
                                                     MetodosGerais.RetornaInicioFimMes(Enumeradores.TipoDataRetorno.InicioMes, DataFinal)) + 1
 
             'Considerando no ínicio e final do periodo a  data de admissão e data de rescisão que está sendo tratada

@@ -124,7 +124,7 @@ Partial Public Class GerCalculoFolha
         Dim intDias As Integer = 0
         Dim intDiaMes As Integer
 
-        intDias = DateDiff("D", dataRescisao, MetodosGerais.RetornaInicioFimMes(TipoDataRetorno.FinalMes, dataRescisao))
+        intDias = DateDiff(DateInterval.Day, dataRescisao, MetodosGerais.RetornaInicioFimMes(TipoDataRetorno.FinalMes, dataRescisao))
 
         intDiaMes = DateAndTime.Day(MetodosGerais.RetornaInicioFimMes(TipoDataRetorno.FinalMes, dataRescisao))
 

@@ -1250,7 +1250,7 @@ Public Class GerFerias
                     rsAqFerias.MoveFirst()
                     For Ctrl As Integer = 0 To rsAqFerias.RecordCount - 1
                         Dim dtFinAq As Date = rsAqFerias.Fields("DataFim_AqF").Value
-                        If CInt(DateDiff("m", dtFinAq, Now)) > 12 Then
+                        If CInt(DateDiff(DateInterval.Month, dtFinAq, Now)) > 12 Then
                             qtdeFeriasVencidas += 1
                         End If
                         rsAqFerias.MoveNext()

@@ -280,7 +280,7 @@ Partial Public Class GerLicFunc
                     ' The gap is counted in whole days from the earlier return to the new start. A
                     ' return on the 1st followed by a start 61 days later is refused, while 60
                     ' days is accepted.
-                    If DateDiff("D", dataDeRetornoAfastamentoAnterior, dataDeInicioAtual) > 60 Then
+                    If DateDiff(DateInterval.Day, dataDeRetornoAfastamentoAnterior, dataDeInicioAtual) > 60 Then
                         resultado.Mensagem = "Somente poderá ser vinculado um afastamento que tenha até 60 dias entre o fim (" & dataDeRetornoAfastamentoAnterior & ") e o início (" & dataDeInicioAtual & ") do atual afastamento lançado."
                     End If
                 End If

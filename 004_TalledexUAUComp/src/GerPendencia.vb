@@ -1970,7 +1970,7 @@ Public Class GerPendencia
             InfoPend.Desc_pen = DetalheId.ToString
             InfoPend.QuemL_pen = atendimentoInfo.UsrCad_atd
             ' Adicionando dia util para processar no mesmo dia caso a data prevista do atendimento for no mesmo dia
-            DiaUtilValidacao = IIf(DateDiff("d", atendimentoInfo.DataCad_atd, atendimentoInfo.DataPrevista_atd) = 0, 0, 1)
+            DiaUtilValidacao = IIf(DateDiff(DateInterval.Day, atendimentoInfo.DataCad_atd, atendimentoInfo.DataPrevista_atd) = 0, 0, 1)
             Using tipoVencimento As New GerTipoVencimento
                 InfoPend.DtPrev_pen = tipoVencimento.PeriodoDiaUtil(Now, DiaUtilValidacao, GerTipoVencimento.TipoValidacaoDiaUtil.TodosFeriados, 0, Nothing)
             End Using

@@ -92,7 +92,7 @@ Partial Public Class GerPropostaVenda
 
                             ' Signed day count from dtCadastro to the new sale date, negative when
                             ' the new date is earlier. Example: 10 Jan to 25 Jan gives 15.
-                            numDiasDifDataProp = DateDiff("D", dtCadastro, dtDataProp)
+                            numDiasDifDataProp = DateDiff(DateInterval.Day, dtCadastro, dtDataProp)
 
                             ' Counts the calendar month boundaries crossed, not full months: 31
                             ' Jan to 1 Feb gives 1, and 1 Jan to 31 Jan gives 0. This count drives
@@ -663,7 +663,7 @@ Partial Public Class GerPropostaVenda
                                             ' date. Such dates move by numDiasDifDataProp days and
                                             ' are not clamped. Example: 1 Mar with a 15-day shift
                                             ' becomes 16 Mar.
-                                            If DateDiff("d", objPropostaPlanoIdx.Data_ppi, dtDataProp) > 0 Then
+                                            If DateDiff(DateInterval.Day, objPropostaPlanoIdx.Data_ppi, dtDataProp) > 0 Then
                                                 ' This writes into the row just read, so the
                                                 ' parameter below carries the new date.
                                                 objPropostaPlanoIdx.Data_ppi = DateAdd(DateInterval.Day, numDiasDifDataProp, objPropostaPlanoIdx.Data_ppi)

@@ -526,12 +526,12 @@ Partial Public Class GerPropostaVenda
                                 ' months.
                                 If Acao <> -1 Then
                                     If Acao = 1 Then
-                                        If blnAtualizaPlanoIdx AndAlso DateDiff("d", objPropostaPlanoIndexador.Data_ppi, dataVenda) > 0 Then
+                                        If blnAtualizaPlanoIdx AndAlso DateDiff(DateInterval.Day, objPropostaPlanoIndexador.Data_ppi, dataVenda) > 0 Then
                                             objPropostaPlanoIndexador.Data_ppi = DateAdd(DateInterval.Day, intDiasMesNovaData, objPropostaPlanoIndexador.Data_ppi)
                                         End If
 
                                     Else
-                                        If DateDiff("d", objPropostaPlanoIndexador.Data_ppi, dataVenda) > 0 Then
+                                        If DateDiff(DateInterval.Day, objPropostaPlanoIndexador.Data_ppi, dataVenda) > 0 Then
                                             objPropostaPlanoIndexador.Data_ppi = DateAdd(DateInterval.Day, intDiasMesNovaData, objPropostaPlanoIndexador.Data_ppi)
                                         End If
                                     End If

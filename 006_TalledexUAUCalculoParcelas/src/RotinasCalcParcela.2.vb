@@ -594,7 +594,7 @@ Partial Public Class RotinasCalcParcela
                 ' to the first one.
                 If blnCobrarJurosProRata1oMes Then
 
-                    If DateDiff("m", p_dtmDataJurosParc, p_dtDataVenc) = 0 Then
+                    If DateDiff(DateInterval.Month, p_dtmDataJurosParc, p_dtDataVenc) = 0 Then
                         dtmInicJuros = p_dtDataVenc
                     Else
                         dtmInicJuros = UAUMath.RetornaInicioFimMes(1, p_dtmDataJurosParc)

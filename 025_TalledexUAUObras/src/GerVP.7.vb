@@ -140,7 +140,7 @@ Partial Public Class GerVP
                             ' DateDiff in days is negative only when DataInicio is earlier than
                             ' dataVp. A fixed start date that is not before the base date is kept
                             ' as it is.
-                            If DateDiff("d", dataVp, item.DataInicio) < 0 Then 'Caso a data do primeiro vencimento seja anterior a data base, muda para o mesmo dia do mes da proxima parcela
+                            If DateDiff(DateInterval.Day, dataVp, item.DataInicio) < 0 Then 'Caso a data do primeiro vencimento seja anterior a data base, muda para o mesmo dia do mes da proxima parcela
                                 item.DataInicio = DateAdd(DateInterval.Month, dtDif, item.DataInicio)
                             End If
                         End If

@@ -444,7 +444,7 @@ Public Class ImportarControleDesembolso
             ' DateDiff counts month boundaries, and both loops below run from 0 to that count
             ' inclusive. For example, 02/2022 to 04/2022 gives 2, so three months are processed:
             ' Feb, Mar and Apr.
-            qntMeses = DateDiff("m", strData, strDataFim)
+            qntMeses = DateDiff(DateInterval.Month, strData, strDataFim)
 
             rsDadosAnt = RetornarValorAntValorTotal(empresa, obra, strData, strDataFim)
 
