@@ -1,3 +1,4 @@
+Imports Newtonsoft.Json
 Imports Newtonsoft.Json.Linq
 
 <Collection("Api")>
@@ -243,5 +244,38 @@ Public Class PessoasTests
         Dim pessoas = CType(JArray.Parse(api.Postar("Pessoas/ConsultarPessoasComVenda", ""))(0), JObject)("Pessoas").Skip(1).
             Select(Function(p) CStr(p("Cod_pes"))).Where(Function(c) c.StartsWith("1518"))
         Assert.Equal({"15180", "15181"}, pessoas)
+    End Sub
+
+    ''' <summary>
+    ''' A person sent as import XML (checked against the schema 004 ships) is written, with the rights the import asks for,
+    ''' with the document, main address and phone given; sent again with another name, the same document changes that
+    ''' person instead of adding one. XML the schema refuses (no FisJur) is answered 400.
+    ''' </summary>
+    <Fact>
+    Public Sub ImportacaoXmlGravaPessoaEDepoisAAltera()
+        api.Permitir("OBIMPORTADADOS")
+        api.Permitir("GECLI")
+        api.Permitir("GETELPES")
+        ' A new person takes the highest code plus one: with no person at all there is none.
+        api.Executar("INSERT INTO Pessoas (Cod_pes, Nome_pes) VALUES (15500, 'Ja cadastrada 15500')")
+        Dim xml = Function(nome As String) "<PessoaXSD><Pessoa><Descricao>" & nome & "</Descricao><FisJur>0</FisJur><CpfCnpj><Cpf>15500155083</Cpf></CpfCnpj>" &
+            "<Endereco>Rua 15500</Endereco><Numero>10</Numero><Setor>Centro</Setor><Uf>GO</Uf><Cidade>Goiania</Cidade><HabilitaRiscoSacado>0</HabilitaRiscoSacado>" &
+            "<Codigo>0</Codigo><Telefones><Telefone><DDD>62</DDD><Fone>32155000</Fone><Tipo>0</Tipo><Principal>1</Principal></Telefone></Telefones>" &
+            "<PessoaJuridica/><PessoaFisica><Valor>0</Valor></PessoaFisica></Pessoa></PessoaXSD>"
+        Dim importar = Function(conteudo As String) api.Cliente.PostAsync("api/v1/Pessoas/ImportarDadosPessoasParaUau",
+            New StringContent(JsonConvert.SerializeObject(New With {.xml = conteudo}), Text.Encoding.UTF8, "application/json")).Result
+
+        Dim resposta = importar(xml("Importada 15500"))
+        Assert.True(resposta.IsSuccessStatusCode, resposta.Content.ReadAsStringAsync().Result)
+        Dim codigo = CInt(api.Executar("SELECT Cod_pes FROM Pessoas WHERE Cpf_pes = '15500155083'"))
+        Assert.Equal("Importada 15500", api.Executar($"SELECT Nome_pes FROM Pessoas WHERE Cod_pes = {codigo}"))
+        Assert.Equal("Rua 15500 Goiania", api.Executar($"SELECT Endereco_pend + ' ' + Cidade_pend FROM PesEndereco WHERE CodPes_pend = {codigo} AND Tipo_pend = 0"))
+        Assert.Equal(1, CInt(api.Executar($"SELECT COUNT(*) FROM PesTel WHERE Pes_tel = {codigo} AND Fone_tel LIKE '%32155000'")))
+
+        resposta = importar(xml("Alterada 15500"))
+        Assert.True(resposta.IsSuccessStatusCode, resposta.Content.ReadAsStringAsync().Result)
+        Assert.Equal($"1 {codigo} Alterada 15500", api.Executar("SELECT CAST(COUNT(*) AS varchar) + ' ' + CAST(MAX(Cod_pes) AS varchar) + ' ' + MAX(Nome_pes) FROM Pessoas WHERE Cpf_pes = '15500155083'"))
+
+        Assert.Equal(Net.HttpStatusCode.BadRequest, importar("<PessoaXSD><Pessoa><Descricao>Sem FisJur</Descricao></Pessoa></PessoaXSD>").StatusCode)
     End Sub
 End Class
