@@ -98,7 +98,9 @@ namespace SqlServerStandIn
             {
                 I32(0); U16(0x0009 | (c.Identity ? 0x0010 : 0));
                 TypeInfo(c);
-                BVarChar(c.Name ?? "");
+                // SQL Server answers an expression with no alias with no name; SQLite names it by its text, which can outrun
+                // the name's one-byte length (a SQL Server name has at most 128 characters).
+                BVarChar(c.Name == null || c.Name.Length > 128 ? "" : c.Name);
             }
         }
 
