@@ -156,7 +156,7 @@ namespace DevExpress.XtraCharts
 
         public void ExportToImage(string filePath, ImageFormat format) { using (var b = Blank()) b.Save(filePath, format); }
         public void ExportToImage(Stream stream, ImageFormat format) { using (var b = Blank()) b.Save(stream, format); }
-        public void ExportToPdf(string filePath) => DevExpress.XtraPrinting.PlainPdf.Write(filePath);
+        public void ExportToPdf(string filePath) => StandIns.PlainPdf.Write(filePath);
         public void ExportToHtml(string filePath) => File.WriteAllText(filePath, "<html><body></body></html>");
         public void ExportToXls(string filePath) => File.WriteAllBytes(filePath, new byte[0]);
         public void ExportToXlsx(string filePath) => File.WriteAllBytes(filePath, new byte[0]);

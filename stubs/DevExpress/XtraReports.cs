@@ -439,7 +439,7 @@ namespace DevExpress.XtraReports.UI
 
         // The page holds the text of the report's controls, one a line (as the designer or the report's
         // code set it: no field is bound).
-        public void ExportToPdf(Stream stream) => PlainPdf.Write(stream, Texts(Bands));
+        public void ExportToPdf(Stream stream) => StandIns.PlainPdf.Write(stream, Texts(Bands));
 
         public void ExportToPdf(string path)
         {

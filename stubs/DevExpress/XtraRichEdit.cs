@@ -85,8 +85,8 @@ namespace DevExpress.XtraRichEdit
             else { var bytes = System.Text.Encoding.UTF8.GetBytes(Text); stream.Write(bytes, 0, bytes.Length); }
         }
 
-        public void ExportToPdf(string fileName) => DevExpress.XtraPrinting.PlainPdf.Write(fileName);
-        public void ExportToPdf(Stream stream) => DevExpress.XtraPrinting.PlainPdf.Write(stream);
+        public void ExportToPdf(string fileName) => StandIns.PlainPdf.Write(fileName);
+        public void ExportToPdf(Stream stream) => StandIns.PlainPdf.Write(stream);
 
         public void ShowPrintDialog() { }
     }
