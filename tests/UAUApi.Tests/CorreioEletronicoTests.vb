@@ -16,4 +16,12 @@ Public Class CorreioEletronicoTests
         Assert.Equal(1, CInt(api.Executar("SELECT COUNT(*) FROM Mail WHERE From_mail = 'U7000'")))
         Assert.Equal("U7001 Obra pronta Aviso 7000", api.Executar("SELECT To_mail + ' ' + CAST(Msg_mail AS NVARCHAR(100)) + ' ' + Ass_mail FROM Mail WHERE From_mail = 'U7000'"))
     End Sub
+
+    ''' <summary>A mail sent by a user goes to the user named as its destination, with the sender as its origin.</summary>
+    <Fact>
+    Public Sub MailInternoVaiAoDestinoInformado()
+        api.Postar("CorreioEletronico/EnviarMailInterno", "{""msg"":""Medicao pronta"",""destino"":""U18001"",""login"":""U18000"",""assunto"":""Aviso 18000""}")
+
+        Assert.Equal("U18001 Aviso 18000", api.Executar("SELECT To_mail + ' ' + Ass_mail FROM Mail WHERE From_mail = 'U18000'"))
+    End Sub
 End Class

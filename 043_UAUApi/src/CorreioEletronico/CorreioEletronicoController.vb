@@ -26,7 +26,7 @@ Namespace CorreioEletronico
         <Route("EnviarMailInterno")>
         Public Function EnviarMailInterno(ByVal request As Models.CorreioEletronico.EnviarMailInternoRequest) As IHttpActionResult
             Try
-                EnviarMailInterno(request.msg, request.login, request.login, request.assunto)
+                EnviarMailInterno(request.msg, request.destino, request.login, request.assunto)
                 Return Ok()
             Catch ex As Exception
                 Return ResponseHandler.ServerError(ex)
