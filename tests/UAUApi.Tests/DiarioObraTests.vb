@@ -84,4 +84,30 @@ Public Class DiarioObraTests
 
         Assert.Equal({"true", "false", "false"}, {existe(11073, 1), existe(11073, 2), existe(11074, 1)})
     End Sub
+
+    ''' <summary>A work's diary number is that of its diary of the day asked for, and 0 when that day has none.</summary>
+    <Fact>
+    Public Sub NumeroDoDiarioEODaData()
+        api.Executar("INSERT INTO DiarioObra (Num_dob, Empresa_dob, Obra_dob, Data_dob, Status_dob) VALUES (18001, 18001, 'D1800', '2024-04-01', 0), (18002, 18001, 'D1800', '2024-04-02', 0)")
+        Dim numero = Function(data As String) api.Postar("DiarioObra/RetornarNumeroDiario", "{""codigo_empresa"":18001,""codigo_obra"":""D1800"",""data_diario"":""" & data & """}")
+
+        Assert.Equal("18002", numero("2024-04-02"))
+        Assert.Equal("0", numero("2024-04-03"))
+    End Sub
+
+    ''' <summary>
+    ''' An occurrence is found by its number and among all of them, and a diary's occurrences come with their reasons and
+    ''' descriptions.
+    ''' </summary>
+    <Fact>
+    Public Sub OcorrenciasConsultadasPorNumeroEPorDiario()
+        api.Executar("INSERT INTO OcorrenciasObra (Descricao_ocob) VALUES ('Chuva 18002')")
+        Dim numero = CInt(api.Executar("SELECT Num_ocob FROM OcorrenciasObra WHERE Descricao_ocob = 'Chuva 18002'"))
+        api.Executar($"INSERT INTO OcorrenciaDiarioObra (NumOco_odo, NumDiario_odo, Motivo_odo) VALUES ({numero}, 18002, 'Parou a obra')")
+        Dim linhas = Function(rota As String, json As String) JArray.Parse(api.Postar("DiarioObra/" & rota, json))(0).First.First.Skip(1)
+
+        Assert.Equal({"Chuva 18002"}, linhas("ConsultarOcorrenciaObraChave", "{""num_oco"":" & numero & "}").Select(Function(l) CStr(l("Descricao_ocob"))))
+        Assert.Contains("Chuva 18002", linhas("ConsultarOcorrenciasGeral", "").Select(Function(l) CStr(l("Descricao_ocob"))))
+        Assert.Equal({$"{numero} Parou a obra Chuva 18002"}, linhas("ConsultarOcorrenciaDiarioObra", "{""numero"":18002}").Select(Function(l) $"{l("NumOco_odo")} {l("Motivo_odo")} {l("Descricao_ocob")}"))
+    End Sub
 End Class
