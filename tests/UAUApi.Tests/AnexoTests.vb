@@ -16,24 +16,20 @@ Public Class AnexoTests
     ''' </summary>
     <Fact>
     Public Sub ArquivoBase64EGravadoNaPastaEVinculadoComSeuHistorico()
-        Dim pasta = Path.Combine(Path.GetTempPath(), "anexos-" & Guid.NewGuid().ToString("N"))
-        Directory.CreateDirectory(pasta)
-        Try
-            api.Executar("INSERT INTO AnexoChaveVinculo (Constante_acv, Tabela_acv, CampoAnexo_acv, CampoEmpresa_acv, Chave_acv) VALUES ('PESSOAS', 'Pessoas', 'Anexos_pes', '', 'Cod_pes')")
-            api.Executar($"INSERT INTO ConfigGerais (Item_cfg, Configuracao_cfg, Valor_cfg) VALUES ('ConfGeral', 'WCaminhoFoto', '{pasta}')")
-            api.Executar("INSERT INTO Pessoas (Cod_pes, Nome_pes) VALUES (7, 'Carla')")
+        api.ComPastaDeAnexos(
+            Sub(pasta)
+                api.Executar(VinculoPessoas)
+                api.Executar("INSERT INTO Pessoas (Cod_pes, Nome_pes) VALUES (7, 'Carla')")
 
-            Dim conteudo = Convert.ToBase64String(Encoding.UTF8.GetBytes("contrato assinado"))
-            api.Postar("Anexo/AnexarArquivosBase64Request", "{""empresa"":1,""usuario"":""ROOT"",""lista_arquivos"":[{""ConteudoArquivo"":""" & conteudo &
-                """,""Identificador"":""PESSOAS 7"",""NomeArquivo"":""doc"",""Extension"":""txt"",""Origem"":1}]}")
+                Dim conteudo = Convert.ToBase64String(Encoding.UTF8.GetBytes("contrato assinado"))
+                api.Postar("Anexo/AnexarArquivosBase64Request", "{""empresa"":1,""usuario"":""ROOT"",""lista_arquivos"":[{""ConteudoArquivo"":""" & conteudo &
+                    """,""Identificador"":""PESSOAS 7"",""NomeArquivo"":""doc"",""Extension"":""txt"",""Origem"":1}]}")
 
-            Dim arquivo = Directory.GetFiles(pasta, "*.txt", SearchOption.AllDirectories).Single()
-            Assert.Equal("contrato assinado", File.ReadAllText(arquivo))
-            Assert.Equal("/doc.txt", api.Executar("SELECT Caminho_arq FROM ArquivoVinculado WHERE Identificador_arq = 'PESSOAS 7' AND Empresa_arq = 1"))
-            Assert.Equal(arquivo, api.Executar("SELECT Caminho_harq FROM HistoricoArquivoVinculado WHERE Identificador_harq = 'PESSOAS 7' AND Acao_harq = 0"))
-        Finally
-            Directory.Delete(pasta, True)
-        End Try
+                Dim arquivo = Directory.GetFiles(pasta, "*.txt", SearchOption.AllDirectories).Single()
+                Assert.Equal("contrato assinado", File.ReadAllText(arquivo))
+                Assert.Equal("/doc.txt", api.Executar("SELECT Caminho_arq FROM ArquivoVinculado WHERE Identificador_arq = 'PESSOAS 7' AND Empresa_arq = 1"))
+                Assert.Equal(arquivo, api.Executar("SELECT Caminho_harq FROM HistoricoArquivoVinculado WHERE Identificador_harq = 'PESSOAS 7' AND Acao_harq = 0"))
+            End Sub)
     End Sub
 
     ''' <summary>Deleting the attachments of a key removes its linked files and answers how many were found and deleted.</summary>
@@ -67,9 +63,11 @@ Public Class AnexoTests
         Assert.Equal(1, CInt(api.Executar("SELECT COUNT(*) FROM Comentario WHERE NumDoc_Com = 'PESSOAS 16001'")))
     End Sub
 
-    ''' <summary>The attachment link of compositions both tests below use, put in by whichever runs first.</summary>
+    ''' <summary>The attachment links of compositions and of people that the tests below use, put in by whichever runs first.</summary>
     Private Const VinculoComposicoes = "INSERT INTO AnexoChaveVinculo (Constante_acv, Tabela_acv, CampoAnexo_acv, CampoEmpresa_acv, Chave_acv) " &
         "SELECT 'COMPOSICOES', 'Composicoes', 'Anexos_comp', '', 'Cod_comp' WHERE NOT EXISTS (SELECT 1 FROM AnexoChaveVinculo WHERE Constante_acv = 'COMPOSICOES')"
+    Private Const VinculoPessoas = "INSERT INTO AnexoChaveVinculo (Constante_acv, Tabela_acv, CampoAnexo_acv, CampoEmpresa_acv, Chave_acv) " &
+        "SELECT 'PESSOAS', 'Pessoas', 'Anexos_pes', '', 'Cod_pes' WHERE NOT EXISTS (SELECT 1 FROM AnexoChaveVinculo WHERE Constante_acv = 'PESSOAS')"
 
     ''' <summary>
     ''' Updating the links of a key marks the comment bit (1) on its record's attachment column while a comment of the key is
@@ -114,5 +112,67 @@ Public Class AnexoTests
         Dim existe = Function(chave As String) api.Postar("Anexo/VerificarExistenciaRegistro", "{""chave"":""" & chave & """,""separarchave_empresa"":false}")
 
         Assert.Equal({"true", "false"}, {existe("COMPOSICOES C16006"), existe("COMPOSICOES C16099")})
+    End Sub
+
+    ''' <summary>A base64 image is written in the attachment folder under its name and extension and linked to its key.</summary>
+    <Fact>
+    Public Sub ImagemBase64GravadaNaPastaEVinculada()
+        api.ComPastaDeAnexos(
+            Sub(pasta)
+                api.Executar(VinculoPessoas)
+                api.Executar("INSERT INTO Pessoas (Cod_pes, Nome_pes) VALUES (18000, 'Fabio')")
+
+                Assert.Equal("true", api.Postar("Anexo/AnexarBase64Imagem", "{""arquivo"":""" & Convert.ToBase64String(Encoding.UTF8.GetBytes("imagem")) &
+                    """,""nome"":""rosto18000"",""identificador"":""PESSOAS 18000"",""usuario"":""U18000"",""extensaoImagem"":""png"",""origem"":1}"))
+
+                Assert.Equal("imagem", File.ReadAllText(Path.Combine(pasta, "rosto18000.png")))
+                Assert.Equal("/rosto18000.png U18000", api.Executar("SELECT Caminho_arq + ' ' + UsrCad_arq FROM ArquivoVinculado WHERE Identificador_arq = 'PESSOAS 18000'"))
+            End Sub)
+    End Sub
+
+    ''' <summary>The SQL commands sent, each ended by a semicolon, are run one after the other.</summary>
+    <Fact>
+    Public Sub ComandosSqlExecutadosEmOrdem()
+        api.Postar("Anexo/ExecutarComandosSql", "{""comando"":""INSERT INTO Pessoas (Cod_pes, Nome_pes) VALUES (18001, 'Gil'); UPDATE Pessoas SET Nome_pes = 'Gilda' WHERE Cod_pes = 18001;""}")
+
+        Assert.Equal("Gilda", api.Executar("SELECT Nome_pes FROM Pessoas WHERE Cod_pes = 18001"))
+    End Sub
+
+    ''' <summary>The linked files of a key are listed with their paths, and no other key's.</summary>
+    <Fact>
+    Public Sub ArquivosDoIdentificadorListados()
+        api.Executar("INSERT INTO ArquivoVinculado (Identificador_arq, Empresa_arq, Caminho_arq, Origem_arq) VALUES ('PESSOAS 18002', 0, '\a18002.txt', 1), ('PESSOAS 18002', 0, '\b18002.txt', 1), ('PESSOAS 18003', 0, '\c18003.txt', 1)")
+
+        Dim linhas = JArray.Parse(api.Postar("Anexo/ConsultarArquivoPorIdentificador", "{""identificador"":""PESSOAS 18002""}"))(0)("ArquivoVinculado").Skip(1)
+        Assert.Equal({"\a18002.txt", "\b18002.txt"}, linhas.Select(Function(l) CStr(l("Caminho_arq"))).OrderBy(Function(c) c))
+    End Sub
+
+    ''' <summary>The occurrences asked for are the active ones when status 0 is asked, and not the inactive.</summary>
+    <Fact>
+    Public Sub OcorrenciasAtivasConsultadas()
+        api.Executar("INSERT INTO Ocorrencia (Num_oco, Descr_oco, AtInat_oco) VALUES (18004, 'Ativa 18004', 0), (18005, 'Inativa 18005', 1)")
+
+        Dim numeros = JArray.Parse(api.Postar("Anexo/ConsultarOcorrencia", "{""status"":0}"))(0).First.First.Skip(1).Select(Function(l) CInt(l("Num_oco")))
+        Assert.Contains(18004, numeros)
+        Assert.DoesNotContain(18005, numeros)
+    End Sub
+
+    ''' <summary>
+    ''' An open link of a key to an occurrence under a restriction is found, is told to restrict the key (false) and gives
+    ''' the message naming the occurrence; another key is free (true) and has no message.
+    ''' </summary>
+    <Fact>
+    Public Sub VinculoAbertoDeOcorrenciaRestringeAChave()
+        api.Executar("INSERT INTO OcorrenciaRestricao (Num_ocr, Descr_ocr, AtInat_ocr) SELECT 14, 'Bloqueia comissao', 0 WHERE NOT EXISTS (SELECT 1 FROM OcorrenciaRestricao WHERE Num_ocr = 14)")
+        api.Executar("INSERT INTO Ocorrencia (Num_oco, Descr_oco, AtInat_oco) VALUES (18006, 'Divida 18006', 0)")
+        api.Executar("INSERT INTO OcorrenciaRestVinc (NumOco_orv, NumOcr_orv) VALUES (18006, 14)")
+        api.Executar("INSERT INTO OcorrenciaVinculo (Num_ocv, NumDoc_ocv, Status_ocv, NumOco_ocv, Empresa_ocv) VALUES (1, 'VENDA 18006', 0, 18006, 18006)")
+        Dim pedido = Function(chave As String) "{""enumoco_restricao"":14,""chave"":""" & chave & """,""empresa"":0,""lng_emp"":0}"
+
+        Dim linhas = JArray.Parse(api.Postar("Anexo/ConsultarOcorrenciaVinculoPorRestricao", pedido("VENDA 18006")))(0).First.First.Skip(1)
+        Assert.Equal({18006}, linhas.Select(Function(l) CInt(l("Num_oco"))))
+        Assert.Equal({"false", "true"}, {api.Postar("Anexo/ValidarRestOcorrenciaVinculo", pedido("VENDA 18006")), api.Postar("Anexo/ValidarRestOcorrenciaVinculo", pedido("VENDA 18099"))})
+        Assert.Contains("Ocorrência: 18006 - Divida 18006", api.Postar("Anexo/RetornaMensRestricaoOcorrenciaVinculo", pedido("VENDA 18006")))
+        Assert.Equal("""""", api.Postar("Anexo/RetornaMensRestricaoOcorrenciaVinculo", pedido("VENDA 18099")))
     End Sub
 End Class

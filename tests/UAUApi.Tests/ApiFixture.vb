@@ -75,6 +75,19 @@ Public Class ApiFixture
         Executar($"INSERT INTO UsrProg (User_up, Prog_up, Atrib_up) SELECT '', '{programa}', 126 WHERE NOT EXISTS (SELECT 1 FROM UsrProg WHERE User_up = '' AND Prog_up = '{programa}')")
     End Sub
 
+    ''' <summary>Runs acao with a new folder as the site's attachment folder (ConfGeral WCaminhoFoto); the folder and setting go after it.</summary>
+    Public Sub ComPastaDeAnexos(acao As Action(Of String))
+        Dim pasta = Path.Combine(Path.GetTempPath(), "anexos-" & Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(pasta)
+        Executar($"INSERT INTO ConfigGerais (Item_cfg, Configuracao_cfg, Valor_cfg) VALUES ('ConfGeral', 'WCaminhoFoto', '{pasta}')")
+        Try
+            acao(pasta)
+        Finally
+            Executar("DELETE FROM ConfigGerais WHERE Item_cfg = 'ConfGeral' AND Configuracao_cfg = 'WCaminhoFoto'")
+            Directory.Delete(pasta, True)
+        End Try
+    End Sub
+
     Private Shared Function PortaLivre() As Integer
         Dim listener As New TcpListener(IPAddress.Loopback, 0)
         listener.Start()
