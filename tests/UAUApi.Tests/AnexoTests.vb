@@ -16,20 +16,18 @@ Public Class AnexoTests
     ''' </summary>
     <Fact>
     Public Sub ArquivoBase64EGravadoNaPastaEVinculadoComSeuHistorico()
-        api.ComPastaDeAnexos(
-            Sub(pasta)
-                api.Executar(VinculoPessoas)
-                api.Executar("INSERT INTO Pessoas (Cod_pes, Nome_pes) VALUES (7, 'Carla')")
+        Dim pasta = api.PastaDeAnexos()
+        api.Executar(VinculoPessoas)
+        api.Executar("INSERT INTO Pessoas (Cod_pes, Nome_pes) VALUES (7, 'Carla')")
 
-                Dim conteudo = Convert.ToBase64String(Encoding.UTF8.GetBytes("contrato assinado"))
-                api.Postar("Anexo/AnexarArquivosBase64Request", "{""empresa"":1,""usuario"":""ROOT"",""lista_arquivos"":[{""ConteudoArquivo"":""" & conteudo &
-                    """,""Identificador"":""PESSOAS 7"",""NomeArquivo"":""doc"",""Extension"":""txt"",""Origem"":1}]}")
+        Dim conteudo = Convert.ToBase64String(Encoding.UTF8.GetBytes("contrato assinado"))
+        api.Postar("Anexo/AnexarArquivosBase64Request", "{""empresa"":1,""usuario"":""ROOT"",""lista_arquivos"":[{""ConteudoArquivo"":""" & conteudo &
+            """,""Identificador"":""PESSOAS 7"",""NomeArquivo"":""doc"",""Extension"":""txt"",""Origem"":1}]}")
 
-                Dim arquivo = Directory.GetFiles(pasta, "*.txt", SearchOption.AllDirectories).Single()
-                Assert.Equal("contrato assinado", File.ReadAllText(arquivo))
-                Assert.Equal("/doc.txt", api.Executar("SELECT Caminho_arq FROM ArquivoVinculado WHERE Identificador_arq = 'PESSOAS 7' AND Empresa_arq = 1"))
-                Assert.Equal(arquivo, api.Executar("SELECT Caminho_harq FROM HistoricoArquivoVinculado WHERE Identificador_harq = 'PESSOAS 7' AND Acao_harq = 0"))
-            End Sub)
+        Dim arquivo = Path.Combine(pasta, "doc.txt")
+        Assert.Equal("contrato assinado", File.ReadAllText(arquivo))
+        Assert.Equal("/doc.txt", api.Executar("SELECT Caminho_arq FROM ArquivoVinculado WHERE Identificador_arq = 'PESSOAS 7' AND Empresa_arq = 1"))
+        Assert.Equal(arquivo, api.Executar("SELECT Caminho_harq FROM HistoricoArquivoVinculado WHERE Identificador_harq = 'PESSOAS 7' AND Acao_harq = 0"))
     End Sub
 
     ''' <summary>Deleting the attachments of a key removes its linked files and answers how many were found and deleted.</summary>
@@ -117,17 +115,15 @@ Public Class AnexoTests
     ''' <summary>A base64 image is written in the attachment folder under its name and extension and linked to its key.</summary>
     <Fact>
     Public Sub ImagemBase64GravadaNaPastaEVinculada()
-        api.ComPastaDeAnexos(
-            Sub(pasta)
-                api.Executar(VinculoPessoas)
-                api.Executar("INSERT INTO Pessoas (Cod_pes, Nome_pes) VALUES (18000, 'Fabio')")
+        Dim pasta = api.PastaDeAnexos()
+        api.Executar(VinculoPessoas)
+        api.Executar("INSERT INTO Pessoas (Cod_pes, Nome_pes) VALUES (18000, 'Fabio')")
 
-                Assert.Equal("true", api.Postar("Anexo/AnexarBase64Imagem", "{""arquivo"":""" & Convert.ToBase64String(Encoding.UTF8.GetBytes("imagem")) &
-                    """,""nome"":""rosto18000"",""identificador"":""PESSOAS 18000"",""usuario"":""U18000"",""extensaoImagem"":""png"",""origem"":1}"))
+        Assert.Equal("true", api.Postar("Anexo/AnexarBase64Imagem", "{""arquivo"":""" & Convert.ToBase64String(Encoding.UTF8.GetBytes("imagem")) &
+            """,""nome"":""rosto18000"",""identificador"":""PESSOAS 18000"",""usuario"":""U18000"",""extensaoImagem"":""png"",""origem"":1}"))
 
-                Assert.Equal("imagem", File.ReadAllText(Path.Combine(pasta, "rosto18000.png")))
-                Assert.Equal("/rosto18000.png U18000", api.Executar("SELECT Caminho_arq + ' ' + UsrCad_arq FROM ArquivoVinculado WHERE Identificador_arq = 'PESSOAS 18000'"))
-            End Sub)
+        Assert.Equal("imagem", File.ReadAllText(Path.Combine(pasta, "rosto18000.png")))
+        Assert.Equal("/rosto18000.png U18000", api.Executar("SELECT Caminho_arq + ' ' + UsrCad_arq FROM ArquivoVinculado WHERE Identificador_arq = 'PESSOAS 18000'"))
     End Sub
 
     ''' <summary>The SQL commands sent, each ended by a semicolon, are run one after the other.</summary>
@@ -174,5 +170,37 @@ Public Class AnexoTests
         Assert.Equal({"false", "true"}, {api.Postar("Anexo/ValidarRestOcorrenciaVinculo", pedido("VENDA 18006")), api.Postar("Anexo/ValidarRestOcorrenciaVinculo", pedido("VENDA 18099"))})
         Assert.Contains("Ocorrência: 18006 - Divida 18006", api.Postar("Anexo/RetornaMensRestricaoOcorrenciaVinculo", pedido("VENDA 18006")))
         Assert.Equal("""""", api.Postar("Anexo/RetornaMensRestricaoOcorrenciaVinculo", pedido("VENDA 18099")))
+    End Sub
+
+    ''' <summary>
+    ''' A contract's files are listed by its company and number under the attachment folder, and those listed are
+    ''' downloaded as one zip that holds each by its name.
+    ''' </summary>
+    <Fact>
+    Public Sub ArquivosDaChaveListadosEBaixadosEmZip()
+        Dim pasta = api.PastaDeAnexos()
+        api.Executar("INSERT INTO ArquivoVinculado (Identificador_arq, Empresa_arq, Caminho_arq, Origem_arq) VALUES ('Contrato 18008', 18008, '\a18008.txt', 1), ('Contrato 18008', 18009, '\b18008.txt', 1)")
+        File.WriteAllText(Path.Combine(pasta, "a18008.txt"), "medicao")
+
+        Dim lista = JObject.Parse(api.Postar("Anexo/ListaArquivoPorChave", "{""Chave"":""contrato"",""Valores"":[""18008"",""18008""]}"))
+        Assert.Equal({$"{Path.Combine(pasta, "a18008.txt")} 1"}, lista("Arquivos").Select(Function(a) $"{a("CaminhoCompleto")} {a("Origem")}"))
+
+        Dim zip = api.Cliente.PostAsync("api/v1/Anexo/BaixarArquivos", New StringContent("{""Arquivos"":" & lista("Arquivos").ToString() & "}", Encoding.UTF8, "application/json")).Result
+        Assert.Equal("application/zip", zip.Content.Headers.ContentType.MediaType)
+        Assert.Contains("a18008.txt", Encoding.ASCII.GetString(zip.Content.ReadAsByteArrayAsync().Result))
+    End Sub
+
+    ''' <summary>
+    ''' The comments of keys that start with the constant are listed, and counted with the files of another constant (none
+    ''' here).
+    ''' </summary>
+    <Fact>
+    Public Sub ComentariosPeloInicioDaConstanteListadosEContados()
+        api.Executar("INSERT INTO Comentario (NumDoc_Com, User_Com, DataHora_Com, Tipo_Com, UsrLogin_Com, CodGrupo_Com, Empresa_Com, Comentario_Com, Excluido_Com) VALUES " &
+                     "('VENDAS 18010-1', 'ANA', '2024-05-01', 0, '', '', 3, 'A', 0), ('VENDAS 18010-2', 'ANA', '2024-05-02', 0, '', '', 3, 'B', 0), ('VENDAS 18011-1', 'ANA', '2024-05-03', 0, '', '', 3, 'C', 0)")
+
+        Dim lista = JArray.Parse(api.Postar("Anexo/ConsultarComentariosSomenteConstante", "{""constante"":""VENDAS 18010"",""empresa"":"""",""tipo_comentario"":-1}"))
+        Assert.Equal({"A", "B"}, lista.Select(Function(c) CStr(c("Comentario"))).OrderBy(Function(c) c))
+        Assert.Equal("2", api.Postar("Anexo/QuantidadeComentariosArquivosSomenteConstante", "{""constComentario"":""VENDAS 18010"",""constArquivo"":""VENDAS 18099"",""empresa"":"""",""tipo_comentario"":-1}"))
     End Sub
 End Class

@@ -75,18 +75,18 @@ Public Class ApiFixture
         Executar($"INSERT INTO UsrProg (User_up, Prog_up, Atrib_up) SELECT '', '{programa}', 126 WHERE NOT EXISTS (SELECT 1 FROM UsrProg WHERE User_up = '' AND Prog_up = '{programa}')")
     End Sub
 
-    ''' <summary>Runs acao with a new folder as the site's attachment folder (ConfGeral WCaminhoFoto); the folder and setting go after it.</summary>
-    Public Sub ComPastaDeAnexos(acao As Action(Of String))
-        Dim pasta = Path.Combine(Path.GetTempPath(), "anexos-" & Guid.NewGuid().ToString("N"))
-        Directory.CreateDirectory(pasta)
-        Executar($"INSERT INTO ConfigGerais (Item_cfg, Configuracao_cfg, Valor_cfg) VALUES ('ConfGeral', 'WCaminhoFoto', '{pasta}')")
-        Try
-            acao(pasta)
-        Finally
-            Executar("DELETE FROM ConfigGerais WHERE Item_cfg = 'ConfGeral' AND Configuracao_cfg = 'WCaminhoFoto'")
-            Directory.Delete(pasta, True)
-        End Try
-    End Sub
+    ''' <summary>
+    ''' The site's attachment folder (ConfGeral WCaminhoFoto), inside the run's folder, set on first use: one for the run,
+    ''' as the site keeps the setting once read.
+    ''' </summary>
+    Public Function PastaDeAnexos() As String
+        Dim anexos = Path.Combine(pasta, "anexos")
+        If Not Directory.Exists(anexos) Then
+            Directory.CreateDirectory(anexos)
+            Executar($"INSERT INTO ConfigGerais (Item_cfg, Configuracao_cfg, Valor_cfg) VALUES ('ConfGeral', 'WCaminhoFoto', '{anexos}')")
+        End If
+        Return anexos
+    End Function
 
     Private Shared Function PortaLivre() As Integer
         Dim listener As New TcpListener(IPAddress.Loopback, 0)
