@@ -203,4 +203,20 @@ Public Class AnexoTests
         Assert.Equal({"A", "B"}, lista.Select(Function(c) CStr(c("Comentario"))).OrderBy(Function(c) c))
         Assert.Equal("2", api.Postar("Anexo/QuantidadeComentariosArquivosSomenteConstante", "{""constComentario"":""VENDAS 18010"",""constArquivo"":""VENDAS 18099"",""empresa"":"""",""tipo_comentario"":-1}"))
     End Sub
+
+    ''' <summary>
+    ''' The active storage is the local one on the attachment folder, and that folder's directories are listed at their first
+    ''' level only.
+    ''' </summary>
+    <Fact>
+    Public Sub ArmazenamentoLocalEPastasDoPrimeiroNivel()
+        Dim pasta = api.PastaDeAnexos()
+        Directory.CreateDirectory(Path.Combine(pasta, "obra18012", "fotos18012"))
+
+        Dim armazenamentos = JArray.Parse(api.Postar("Anexo/ListarArmazenamentos", ""))
+        Assert.Equal(pasta, CStr(armazenamentos.Single(Function(a) CStr(a("Nome")) = "Local")("Pasta")))
+        Dim nomes = JArray.Parse(api.Postar("Anexo/ListarDiretorios", "{""Caminho"":"""",""Origem"":1}")).Select(Function(d) CStr(d("Nome")))
+        Assert.Contains("/obra18012", nomes)
+        Assert.DoesNotContain(nomes, Function(n) n.Contains("fotos18012"))
+    End Sub
 End Class
