@@ -26,4 +26,16 @@ Public Class RegistroTests
         api.Executar("INSERT INTO ConfigGerais (Item_cfg, Configuracao_cfg, Valor_cfg) VALUES ('Site8000', 'Vinculo8000', '8000')")
         Assert.Contains("licença de TESTES", validar())
     End Sub
+
+    ''' <summary>The database counts as a test one while it has no registry key, and not with a key that lacks the test mark.</summary>
+    <Fact>
+    Public Sub BancoDeTesteSoSemChaveComMarcaDeTeste()
+        Assert.Equal("true", api.Postar("Registro/VerificarTipoBancoTeste", ""))
+        api.Executar("INSERT INTO ConfigGerais (Item_cfg, Configuracao_cfg, Valor_cfg) VALUES ('ChaveRegistro', 'ChaveRegistro', 'X18000')")
+        Try
+            Assert.Equal("false", api.Postar("Registro/VerificarTipoBancoTeste", ""))
+        Finally
+            api.Executar("DELETE FROM ConfigGerais WHERE Item_cfg = 'ChaveRegistro'")
+        End Try
+    End Sub
 End Class
