@@ -8,12 +8,17 @@ Public Class DiarioEquipamentoTests
         Me.api = api
     End Sub
 
+    ''' <summary>An equipment (asset codigo of the company and work given) and its operator, a person of the same code.</summary>
+    Private Sub Equipamento(codigo As Integer, empresa As Integer, obra As String)
+        api.Executar($"INSERT INTO Pessoas (Cod_pes, Nome_pes) VALUES ({codigo}, 'Operador')")
+        api.Executar($"INSERT INTO Patrimonio (Num_Pat, Empresa_Pat, Obra_Pat) VALUES ({codigo}, {empresa}, '{obra}')")
+        api.Executar($"INSERT INTO Equipamento (NumPat_Equ, TipoControle_Equ) VALUES ({codigo}, 0)")
+    End Sub
+
     ''' <summary>An equipment's diary entries of a period are those that left within it, up to the whole of its last day.</summary>
     <Fact>
     Public Sub DiarioDoPeriodoTrazAsSaidasDentroDele()
-        api.Executar("INSERT INTO Pessoas (Cod_pes, Nome_pes) VALUES (1400, 'Operador')")
-        api.Executar("INSERT INTO Patrimonio (Num_Pat, Empresa_Pat, Obra_Pat) VALUES (1400, 1400, 'DE1')")
-        api.Executar("INSERT INTO Equipamento (NumPat_Equ, TipoControle_Equ) VALUES (1400, 0)")
+        Equipamento(1400, 1400, "DE1")
         api.Executar("INSERT INTO DiarioEquipamento (NumPatEqu_DiaEqu, NumSeq_DiaEqu, DataSaida_DiaEqu, CodOperador_DiaEqu) VALUES " &
             "(1400, 1, '2024-02-28 08:00', 1400), (1400, 2, '2024-03-01 08:00', 1400), (1400, 3, '2024-03-31 17:00', 1400), (1400, 4, '2024-04-02 08:00', 1400)")
 
@@ -28,9 +33,7 @@ Public Class DiarioEquipamentoTests
     <Fact>
     Public Sub DiarioEGravadoSugereOProximoEEExcluido()
         api.Permitir("PTAPONTAMENTODIARIO")
-        api.Executar("INSERT INTO Pessoas (Cod_pes, Nome_pes) VALUES (11000, 'Operador')")
-        api.Executar("INSERT INTO Patrimonio (Num_Pat, Empresa_Pat, Obra_Pat) VALUES (11000, 11, 'DE11')")
-        api.Executar("INSERT INTO Equipamento (NumPat_Equ, TipoControle_Equ) VALUES (11000, 0)")
+        Equipamento(11000, 11, "DE11")
 
         Dim sequencia = api.Postar("DiarioEquipamento/GravarDados", "{""usuario_logado"":"""",""info_dados"":{""NumPatEqu_DiaEqu"":11000," &
             """DataSaida_DiaEqu"":""2024-03-01T08:00:00"",""HorimetroSaida_DiaEqu"":100,""DataRetorno_DiaEqu"":""2024-03-01T17:00:00"",""HorimetroRetorno_DiaEqu"":150," &
@@ -50,9 +53,7 @@ Public Class DiarioEquipamentoTests
     <Fact>
     Public Sub SaidaAbaixoDaChegadaAnteriorNaoEGravada()
         api.Permitir("PTAPONTAMENTODIARIO")
-        api.Executar("INSERT INTO Pessoas (Cod_pes, Nome_pes) VALUES (11510, 'Operador')")
-        api.Executar("INSERT INTO Patrimonio (Num_Pat, Empresa_Pat, Obra_Pat) VALUES (11510, 11, 'DE115')")
-        api.Executar("INSERT INTO Equipamento (NumPat_Equ, TipoControle_Equ) VALUES (11510, 0)")
+        Equipamento(11510, 11, "DE115")
         api.Executar("INSERT INTO DiarioEquipamento (NumPatEqu_DiaEqu, NumSeq_DiaEqu, DataSaida_DiaEqu, HorimetroSaida_DiaEqu, DataRetorno_DiaEqu, HorimetroRetorno_DiaEqu, CodOperador_DiaEqu) VALUES " &
             "(11510, 1, '2024-03-01 08:00', 100, '2024-03-01 17:00', 150, 11510), (11510, 2, '2024-03-02 08:00', 160, '2024-03-02 17:00', 200, 11510)")
         Dim alterar = Sub(saida As Integer) api.Postar("DiarioEquipamento/GravarDados", "{""usuario_logado"":"""",""info_dados"":{""NumPatEqu_DiaEqu"":11510,""NumSeq_DiaEqu"":2," &
@@ -65,5 +66,16 @@ Public Class DiarioEquipamentoTests
         Assert.Equal(160, saidaGravada())
         alterar(155)
         Assert.Equal(155, saidaGravada())
+    End Sub
+
+    ''' <summary>An equipment's diary entry is read by its sequence with its operator's name, and all its entries with sequence 0.</summary>
+    <Fact>
+    Public Sub DiarioLidoPelaSequenciaOuTodos()
+        Equipamento(18020, 18020, "DE180")
+        api.Executar("INSERT INTO DiarioEquipamento (NumPatEqu_DiaEqu, NumSeq_DiaEqu, DataSaida_DiaEqu, CodOperador_DiaEqu) VALUES (18020, 1, '2024-03-01 08:00', 18020), (18020, 2, '2024-03-02 08:00', 18020)")
+        Dim linhas = Function(sequencia As Integer) JArray.Parse(api.Postar("DiarioEquipamento/ConsultarDadosPorCodigoESequencia", "{""codigo"":18020,""numero_sequencia"":" & sequencia & "}"))(0)("DiarioEquipamento").Skip(1)
+
+        Assert.Equal({"2 Operador"}, linhas(2).Select(Function(l) $"{l("NumSeq_DiaEqu")} {l("NomeOperador")}"))
+        Assert.Equal(2, linhas(0).Count())
     End Sub
 End Class
