@@ -78,4 +78,15 @@ Public Class DiarioEquipamentoTests
         Assert.Equal({"2 Operador"}, linhas(2).Select(Function(l) $"{l("NumSeq_DiaEqu")} {l("NomeOperador")}"))
         Assert.Equal(2, linhas(0).Count())
     End Sub
+
+    ''' <summary>An entry is valid when complete, and not when it leaves after it arrives.</summary>
+    <Fact>
+    Public Sub DiarioValidoSoComSaidaAntesDaChegada()
+        api.Permitir("PTAPONTAMENTODIARIO")
+        Dim valido = Function(retorno As String) api.Postar("DiarioEquipamento/ValidarGravacaoDados", "{""usuario_logado"":"""",""inclusao"":true,""info_dados"":{""NumPatEqu_DiaEqu"":18021," &
+            """DataSaida_DiaEqu"":""2024-03-01T08:00:00"",""HorimetroSaida_DiaEqu"":100,""DataRetorno_DiaEqu"":""" & retorno & """,""HorimetroRetorno_DiaEqu"":150," &
+            """Origem_DiaEqu"":""Patio"",""DescServ_DiaEqu"":""Terraplenagem"",""CodOperador_DiaEqu"":18021,""EmpObrLotacao_DiaEqu"":18021,""CodObrLotacao_DiaEqu"":""DE180""}}")
+
+        Assert.Equal({"true", "false"}, {valido("2024-03-01T17:00:00"), valido("2024-02-29T17:00:00")})
+    End Sub
 End Class

@@ -53,7 +53,7 @@ Namespace DiarioEquipamento
                     request.mensagem_retorno = resultado.Mensagem
                 End If
 
-                Return Ok(True)
+                Return Ok(resultado.Sucesso)
             Catch ex As Exception
                 Return ResponseHandler.ServerError(ex, "")
             End Try
