@@ -1,3 +1,5 @@
+Imports Newtonsoft.Json.Linq
+
 <Collection("Api")>
 Public Class AbastecimentoTests
     Private ReadOnly api As ApiFixture
@@ -47,5 +49,24 @@ Public Class AbastecimentoTests
         Assert.Equal(300.0, Double.Parse(api.Postar("Abastecimento/RetornarProximoHodometroInicial", "{""codigo_equipamento"":11001}"), Globalization.CultureInfo.InvariantCulture))
         Assert.Equal("true", api.Postar("Abastecimento/TipoCombustivelUtilizadoAbastecimento", "{""codigo_equipamento"":11001,""codigotipo_comb"":""D1101""}"))
         Assert.Equal("false", api.Postar("Abastecimento/TipoCombustivelUtilizadoAbastecimento", "{""codigo_equipamento"":11001,""codigotipo_comb"":""G1101""}"))
+    End Sub
+
+    ''' <summary>
+    ''' An equipment's fill-up is read by its sequence with its operator's and supplier's names, and its fill-ups of a period
+    ''' are those saved within it, up to the whole of its last day.
+    ''' </summary>
+    <Fact>
+    Public Sub AbastecimentosLidosPelaSequenciaEPeloPeriodo()
+        api.Executar("INSERT INTO Pessoas (Cod_pes, Nome_pes) VALUES (18030, 'Operador'), (18031, 'Posto')")
+        api.Executar("INSERT INTO Patrimonio (Num_Pat, Empresa_Pat, Obra_Pat) VALUES (18030, 18030, 'AB180')")
+        api.Executar("INSERT INTO Equipamento (NumPat_Equ, TipoControle_Equ) VALUES (18030, 0)")
+        api.Executar("INSERT INTO Abastecimento (NumPatEqu_Abas, NumSeq_Abas, DataCad_Abas, CodOperador_Abas, CodForn_Abas) VALUES " &
+            "(18030, 1, '2024-03-01', 18030, 18031), (18030, 2, '2024-03-10 15:00', 18030, 18031), (18030, 3, '2024-03-11', 18030, 18031)")
+        Dim linhas = Function(rota As String, json As String) JArray.Parse(api.Postar("Abastecimento/" & rota, json))(0)("Abastecimento").Skip(1)
+
+        Assert.Equal({"2 Operador Posto"}, linhas("ConsultarAbastecimentoEquipamentoPorCodigoEquipamentoESequencia", "{""codigo_equipamento"":18030,""numero_sequencia"":2}").
+            Select(Function(l) $"{l("NumSeq_Abas")} {l("NomeOperador")} {l("NomeFornecedor")}"))
+        Assert.Equal({1, 2}, linhas("ConsultarAbastecimentoEquipamentoPorCodigoEquipamentoEPeriodo", "{""codigo_equipamento"":18030,""periodo_de"":""2024-03-01"",""periodo_ate"":""2024-03-10""}").
+            Select(Function(l) CInt(l("NumSeq_Abas"))).OrderBy(Function(n) n))
     End Sub
 End Class
