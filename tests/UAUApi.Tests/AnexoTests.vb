@@ -219,4 +219,13 @@ Public Class AnexoTests
         Assert.Contains("/obra18012", nomes)
         Assert.DoesNotContain(nomes, Function(n) n.Contains("fotos18012"))
     End Sub
+
+    ''' <summary>The files of an identifier that has no linked file are refused, naming it.</summary>
+    <Fact>
+    Public Sub ArquivosDeIdentificadorSemVinculoRecusados()
+        Dim resposta = api.Cliente.PostAsync("api/v1/Anexo/RetornarArquivosEmListaBytes", New StringContent("{""identificador"":""PESSOAS 18040""}", Encoding.UTF8, "application/json")).Result
+
+        Assert.Equal(Net.HttpStatusCode.BadRequest, resposta.StatusCode)
+        Assert.Contains("''PESSOAS 18040'' não existe", resposta.Content.ReadAsStringAsync().Result)
+    End Sub
 End Class
