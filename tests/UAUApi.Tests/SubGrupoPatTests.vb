@@ -18,4 +18,20 @@ Public Class SubGrupoPatTests
 
         Assert.Equal("Retroescavadeiras", CStr(api.Executar("SELECT Descricao_SubGrPat FROM SubGrupoPatrimonio WHERE Codigo_SubGrPat = 8010 AND CodGrPat_SubGrPat = 8010")))
     End Sub
+
+    ''' <summary>
+    ''' Subgroups found by a part of their description come with their group's description; one whose group isn't stored is
+    ''' left out. Deleting a subgroup by its code removes its row.
+    ''' </summary>
+    <Fact>
+    Public Sub SubGruposPelaDescricaoComOGrupoEExcluido()
+        api.Executar("INSERT INTO GrupoPatrimonio (Codigo_GrPat, Descricao_GrPat) VALUES (22000, 'Grupo 22000')")
+        api.Executar("INSERT INTO SubGrupoPatrimonio (Codigo_SubGrPat, Descricao_SubGrPat, CodGrPat_SubGrPat) VALUES (22000, 'Guindaste 22000', 22000), (22001, 'Guindaste 22001', 22999)")
+
+        Dim linhas = Newtonsoft.Json.Linq.JArray.Parse(api.Postar("SubGrupoPat/ConsultarSubGrupoPatrimonio", "{""consultar_por"":1,""filtro_pesquisa"":""Guindaste 2200""}"))(0)("SubGrupoPatrimonio").Skip(1)
+        Assert.Equal({"22000 Grupo 22000"}, linhas.Select(Function(l) $"{l("Codigo_SubGrPat")} {l("Descricao_GrPat")}"))
+
+        api.Postar("SubGrupoPat/ExcluirSubGrupoPatrimonio", "{""codigosubgrupo_pat"":22000}")
+        Assert.Equal(0, CInt(api.Executar("SELECT COUNT(*) FROM SubGrupoPatrimonio WHERE Codigo_SubGrPat = 22000")))
+    End Sub
 End Class
