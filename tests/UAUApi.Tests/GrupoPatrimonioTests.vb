@@ -26,4 +26,15 @@ Public Class GrupoPatrimonioTests
 
         Assert.Equal(0, CInt(api.Executar("SELECT COUNT(*) FROM GrupoPatrimonio WHERE Codigo_GrPat = 11000")))
     End Sub
+
+    ''' <summary>Asset groups are found by their code, and by a part of their description.</summary>
+    <Fact>
+    Public Sub GruposPeloCodigoEPelaDescricao()
+        api.Executar("INSERT INTO GrupoPatrimonio (Codigo_GrPat, Descricao_GrPat) VALUES (22010, 'Frota 22010'), (22011, 'Frota 22011'), (22012, 'Moveis 22012')")
+        Dim codigos = Function(consultarPor As Integer, filtro As String) Newtonsoft.Json.Linq.JArray.Parse(api.Postar("GrupoPatrimonio/ConsultarGrupoPatrimonio",
+            $"{{""consultar_por"":{consultarPor},""filtro_pesquisa"":""{filtro}""}}"))(0)("GrupoPatrimonio").Skip(1).Select(Function(l) CInt(l("Codigo_GrPat")))
+
+        Assert.Equal({22012}, codigos(0, "22012"))
+        Assert.Equal({22010, 22011}, codigos(1, "Frota 2201").OrderBy(Function(c) c))
+    End Sub
 End Class
