@@ -1,3 +1,5 @@
+Imports Newtonsoft.Json
+
 <Collection("Api")>
 Public Class EquipamentoTests
     Private ReadOnly api As ApiFixture
@@ -83,5 +85,42 @@ Public Class EquipamentoTests
 
         Dim linhas = Newtonsoft.Json.Linq.JArray.Parse(api.Postar("Equipamento/ConsultarPatrimonioPorEmpresaObraEDescricao", "{""codigo_empresa"":16003,""codigo_obra"":""E1602"",""descricao"":""Trator""}"))(0)("Patrimonio").Skip(1)
         Assert.Equal({"T1"}, linhas.Select(Function(l) CStr(l("CodPat_Pat"))))
+    End Sub
+
+    ''' <summary>
+    ''' An equipment is found by its code, by itself and with its asset (the asset's work and the equipment's plate), each
+    ''' as rows and as one object.
+    ''' </summary>
+    <Fact>
+    Public Sub EquipamentoEPatrimonioPeloCodigo()
+        api.Executar("INSERT INTO Empresas (Codigo_emp, Desc_emp) VALUES (22020, 'Vinte e dois mil e vinte')")
+        api.Executar("INSERT INTO Obras (Empresa_obr, Cod_obr, Descr_obr) VALUES (22020, 'E2202', 'Ponte 22020')")
+        api.Executar("INSERT INTO Patrimonio (Num_Pat, Empresa_Pat, Obra_Pat, CodPat_Pat) VALUES (22020, 22020, 'E2202', 'GRUA')")
+        api.Executar("INSERT INTO Equipamento (NumPat_Equ, TipoControle_Equ, Placa_Equ) VALUES (22020, 0, 'EQP2202')")
+        Dim consultar = Function(rota As String) api.Postar("Equipamento/" & rota, "{""codigo_equipamento"":22020,""relacionar_equipamento"":true}")
+
+        Assert.Equal("EQP2202", CStr(Linq.JArray.Parse(consultar("ConsultarEquipamentoPorCodigoEquipamento"))(0)("Equipamento")(1)("Placa_Equ")))
+        Assert.Equal("EQP2202", CStr(Linq.JObject.Parse(consultar("ConsultarInfoEquipamentoPorCodigoEquipamento"))("placa_equ")))
+        Dim patrimonio = Linq.JArray.Parse(consultar("ConsultarPatrimonioEquipamentoPorCodigoEquipamento"))(0)("Patrimonio")(1)
+        Assert.Equal("GRUA Ponte 22020 EQP2202", $"{patrimonio("CodPat_Pat")} {patrimonio("Descr_obr")} {patrimonio("Placa_Equ")}")
+        Assert.Equal("GRUA", CStr(Linq.JObject.Parse(consultar("ConsultarInfoPatrimonioEquipamentoPorCodigoEquipamento"))("CodPat_Pat")))
+    End Sub
+
+    ''' <summary>
+    ''' A work's equipment assets by their complement: as given (a pattern), of any status (5 too), with the equipment's columns; and
+    ''' by a code pattern and a part of the complement among those of status 3, 4 or 7. Assets that aren't equipment are left out.
+    ''' </summary>
+    <Fact>
+    Public Sub PatrimoniosEquipamentoPeloComplementoEPeloCodigo()
+        api.Executar("INSERT INTO Empresas (Codigo_emp, Desc_emp) VALUES (22021, 'Vinte e dois mil e vinte e um')")
+        api.Executar("INSERT INTO Obras (Empresa_obr, Cod_obr, Descr_obr) VALUES (22021, 'E2203', 'Estrada 22021')")
+        api.Executar("INSERT INTO Patrimonio (Num_Pat, Empresa_Pat, Obra_Pat, CodPat_Pat, Status_Pat, Complemento_Pat) VALUES " &
+                     "(22021, 22021, 'E2203', 'T1', 3, 'Trator azul'), (22022, 22021, 'E2203', 'T2', 5, 'Trator velho'), (22023, 22021, 'E2203', 'T3', 4, 'Trator'), (22024, 22021, 'E2203', 'X1', 7, 'Trator verde')")
+        api.Executar("INSERT INTO Equipamento (NumPat_Equ, TipoControle_Equ, Placa_Equ) VALUES (22021, 0, 'P1'), (22022, 0, 'P2'), (22024, 0, 'P4')")
+        Dim codigos = Function(rota As String, filtro As String) Linq.JArray.Parse(api.Postar("Equipamento/" & rota, "{""codigo_empresa"":22021,""codigo_obra"":""E2203""," & filtro & "}"))(0)("Patrimonio").
+            Skip(1).Select(Function(l) $"{l("CodPat_Pat")}{l("Placa_Equ")}").OrderBy(Function(c) c)
+
+        Assert.Equal({"T1P1", "T2P2", "X1P4"}, codigos("ConsultarPatrimonioEquipamentoPorEmpresaObraEDescricaoPatrimonio", """descricao"":""Trator %"""))
+        Assert.Equal({"T1"}, codigos("ConsultarPatrimonioEquipamentoPorEmpresaObraCodigoEDescricaoPatrimonio", """codigo_patrimonio"":""T%"",""descricao_patrimonio"":""Trator"""))
     End Sub
 End Class
