@@ -42,4 +42,28 @@ Public Class TipoCombustivelTests
 
         Assert.Equal({"K1125", "K1126"}, linhas.Select(Function(l) CStr(l("Codigo_TComb"))).Where(Function(c) c.StartsWith("K112")))
     End Sub
+
+    ''' <summary>The deletion check answers that two equipments or one use a fuel type, and nothing for one none uses.</summary>
+    <Fact>
+    Public Sub ValidarExclusaoDizQuantosEquipamentosUsamOTipo()
+        api.Permitir("PTTIPOCOMBUSTIVEL")
+        api.Executar("INSERT INTO CombEquipamento (NumPatEqu_Cequ, CodTComb_Cequ) VALUES (22080, 'V2208'), (22081, 'V2208'), (22082, 'W2208')")
+        Dim validar = Function(codigo As String) api.Postar("TipoCombustivel/ValidarExclusãoTipoCombustivel", $"{{""codigotipo_comb"":""{codigo}"",""usuario_logado"":""""}}")
+
+        Assert.Contains("Existem equipamentos", validar("V2208"))
+        Assert.Contains("Existe um equipamento", validar("W2208"))
+        Assert.Equal("""""", validar("Z2208"))
+    End Sub
+
+    ''' <summary>Fuel types by their code (as rows and as one object) and all in code order.</summary>
+    <Fact>
+    Public Sub TiposPeloCodigoETodos()
+        api.Executar("INSERT INTO TipoCombustivel (Codigo_TComb, Descricao_TComb) VALUES ('M2209', 'GNV 22090'), ('L2209', 'Biodiesel 22090')")
+        Dim codigos = Function(rota As String, json As String) Newtonsoft.Json.Linq.JArray.Parse(api.Postar("TipoCombustivel/" & rota, json))(0)("TipoCombustivel").
+            Skip(1).Select(Function(l) CStr(l("Codigo_TComb"))).Where(Function(c) c.EndsWith("2209"))
+
+        Assert.Equal({"M2209"}, codigos("ConsultarTipoCombustivelPorChave", "{""codigotipo_comb"":""M2209""}"))
+        Assert.Equal({"L2209", "M2209"}, codigos("ConsultarTodosTiposCombustiveis", "{}"))
+        Assert.Equal("GNV 22090", CStr(Newtonsoft.Json.Linq.JObject.Parse(api.Postar("TipoCombustivel/ConsultarInfoTipoCombustivelPorChave", "{""codigotipo_comb"":""M2209""}"))("descricao_tcomb")))
+    End Sub
 End Class
