@@ -253,9 +253,10 @@ Partial Public Class GerManutencaoPat
                 .Query.Load()
 
                 If auxColResult.RowCount > 0 Then
-                    ' Codes 1 to 6 map to the purchasing stages. Any other code, or no row at all,
-                    ' falls through to StatusItem.Manutencao.
-                    Select Case CShort(auxColResult.GetDataSet.Tables(0).Rows(0)("StatusItem"))
+                    ' Codes 1 to 6 map to the purchasing stages. Any other code, no code (an item
+                    ' outside the purchasing chain), or no row at all, falls through to StatusItem.Manutencao.
+                    Dim codigoStatus = auxColResult.GetDataSet.Tables(0).Rows(0)("StatusItem")
+                    Select Case If(IsDBNull(codigoStatus), 0S, CShort(codigoStatus))
                         Case 1
                             Return GerManutencaoPat.StatusItem.PedidosDeCompra
                         Case 2

@@ -71,4 +71,18 @@ Public Class ManutencaoPatrimonioTests
         gravar(2)
         Assert.Equal("1 2", CStr(api.Executar("SELECT CAST(COUNT(*) AS VARCHAR) + ' ' + CAST(CAST(SUM(Qtde_ItensMnt) AS INT) AS VARCHAR) FROM ItensManut WHERE NumPat_ItensMnt = 11520")))
     End Sub
+
+    ''' <summary>An item of a maintenance with a service linked to it can't be deleted, and the answer says so; one with nothing linked can.</summary>
+    <Fact>
+    Public Sub ItemComServicoVinculadoNaoPodeSerExcluido()
+        api.Executar("INSERT INTO ItensManut (NumMnt_ItensMnt, NumPat_ItensMnt, Num_ItensMnt, CodIns_ItensMnt) VALUES (1, 22120, 1, 'I2212'), (1, 22120, 2, 'J2212')")
+        api.Executar("INSERT INTO ServItemManut (CodPes_ServMnt, NumItem_ServMnt, NumMnt_ServMnt, NumPat_ServMnt) VALUES (22120, 1, 1, 22120)")
+        Dim validar = Function(item As Integer, insumo As String) JObject.Parse(api.Postar("ManutencaoPatrimonio/ValidarExclusaoItemManutencao",
+            $"{{""item_manutencao"":{{""num_itensmnt"":{item},""nummnt_itensmnt"":1,""numpat_itensmnt"":22120,""codins_itensmnt"":""{insumo}""}}}}"))
+
+        Dim recusa = validar(1, "I2212")
+        Assert.False(recusa.Value(Of Boolean)("Sucesso"))
+        Assert.Contains("serviço(s) vinculado(s)", recusa.Value(Of String)("Mensagem"))
+        Assert.True(validar(2, "J2212").Value(Of Boolean)("Sucesso"))
+    End Sub
 End Class
