@@ -72,6 +72,47 @@ Public Class ManutencaoPatrimonioTests
         Assert.Equal("1 2", CStr(api.Executar("SELECT CAST(COUNT(*) AS VARCHAR) + ' ' + CAST(CAST(SUM(Qtde_ItensMnt) AS INT) AS VARCHAR) FROM ItensManut WHERE NumPat_ItensMnt = 11520")))
     End Sub
 
+    ''' <summary>
+    ''' A maintenance's totals: its items' quantity times price (2 × 15.5 + 1 × 4 = 35), plus its surcharges (type 1) less its
+    ''' discounts (type 0). The list by period, status and work gives them on each maintenance with its status described; one
+    ''' maintenance gives them with its items (and, by itself, its asset's complement), each with its input's description and standard unit.
+    ''' </summary>
+    <Fact>
+    Public Sub ManutencoesComSeusTotais()
+        api.Executar("INSERT INTO Patrimonio (Num_Pat, Empresa_Pat, Obra_Pat, CodPat_Pat, Complemento_Pat) VALUES (22100, 22100, 'M2210', 'P2210', 'Betoneira 22100')")
+        api.Executar("INSERT INTO Manutencao (NumPat_Mnt, Num_Mnt, Empresa_Mnt, Obra_Mnt, Status_Mnt, Tipo_mnt, DataCad_Mnt) VALUES " &
+                     "(22100, 1, 22100, 'M2210', 1, 0, '2024-05-10'), (22100, 2, 22100, 'M2210', 0, 0, '2024-05-10'), (22100, 3, 22100, 'M2210', 1, 0, '2024-07-01')")
+        api.Executar("INSERT INTO ItensManut (NumMnt_ItensMnt, NumPat_ItensMnt, Num_ItensMnt, CodIns_ItensMnt, Qtde_ItensMnt, PrecoUnit_ItensMnt) VALUES (1, 22100, 1, 'I2210', 2, 15.5), (1, 22100, 2, 'J2210', 1, 4)")
+        api.Executar("INSERT INTO DescAcrManutencao (NumMnt_DescAcrMnt, NumPatMnt_DescAcrMnt, NumSeq_DescAcrMnt, Tipo_DescAcrMnt, Valor_DescAcrMnt) VALUES (1, 22100, 1, 1, 10), (1, 22100, 2, 0, 5)")
+        api.Executar("INSERT INTO InsumosGeral (Cod_ins, Descr_ins) VALUES ('I2210', 'Areia'), ('J2210', 'Brita')")
+        api.Executar("INSERT INTO UnidInsumoGeral (CodIns_UnIns, CodUn_UnIns, Padrao_UnIns) VALUES ('I2210', 'un', 1), ('J2210', 'm3', 1), ('J2210', 't', 0)")
+        Dim totais = Function(l As Newtonsoft.Json.Linq.JToken) $"{l("Num_Mnt")} {CDbl(l("SubTotal"))} {CDbl(l("TotalAcrescimo"))} {CDbl(l("TotalDesconto"))} {CDbl(l("Total"))}"
+
+        Dim linhas = JArray.Parse(api.Postar("ManutencaoPatrimonio/ObterRelacaoETotaisManutencaoPatrimonio",
+            "{""periodo_de"":""2024-05-01"",""periodo_ate"":""2024-05-31"",""status"":""1"",""tipo_manutencao"":"""",""codigo_empresa"":22100,""codigo_obra"":""M2210""}"))(0).First.First.Skip(1)
+        Assert.Equal({"1 35 10 5 40 Aprovada"}, linhas.Select(Function(l) totais(l) & " " & CStr(l("DescStatus"))))
+
+        Dim relacao = JArray.Parse(api.Postar("ManutencaoPatrimonio/ObterRelacaoManutencaoEItensManutecao", "{""numero_manutencao"":1,""numero_patrimonio"":22100}"))
+        Assert.Equal("1 35 10 5 40", totais(relacao(0)("Manutencao")(1)))
+        Assert.Equal("Betoneira 22100", CStr(JArray.Parse(api.Postar("ManutencaoPatrimonio/ConsultaManutencaoPatrimonio", "{""numero_manutencao"":1,""numero_patrimonio"":22100}"))(0).First.First(1)("Complemento_Pat")))
+        Assert.Equal({"I2210 Areia un", "J2210 Brita m3"}, relacao(1)("ItensManut").Skip(1).Select(Function(l) $"{l("CodIns_ItensMnt")} {l("Descr_ins")} {l("CodUn_UnIns")}").OrderBy(Function(c) c))
+    End Sub
+
+    ''' <summary>
+    ''' The assets of a work free (1) or rented (2) that have a location row (status 0 to 2 or none), by a complement pattern;
+    ''' a rented one comes with its highest such location, a free one with none.
+    ''' </summary>
+    <Fact>
+    Public Sub PatrimoniosParaManutencaoComALocacao()
+        api.Executar("INSERT INTO Patrimonio (Num_Pat, Empresa_Pat, Obra_Pat, CodPat_Pat, Status_Pat, Complemento_Pat) VALUES " &
+                     "(22110, 22110, 'M2211', 'A1', 2, 'Grua 1'), (22111, 22110, 'M2211', 'A2', 1, 'Grua 2'), (22112, 22110, 'M2211', 'A3', 3, 'Grua 3'), (22113, 22110, 'M2211', 'A4', 1, 'Grua 4'), (22114, 22110, 'M2211', 'A5', 1, 'Pa 5')")
+        api.Executar("INSERT INTO ItensPatLoc (CodLoc_ItensLoc, EmpLoc_ItensLoc, NumPat_ItensLoc, ObraLoc_ItensLoc, Status_ItensLoc) VALUES " &
+                     "(5, 22110, 22110, 'M2211', 1), (7, 22110, 22110, 'M2211', 0), (8, 22110, 22110, 'M2211', 3), (9, 22110, 22111, 'M2211', NULL), (3, 22110, 22112, 'M2211', 1), (4, 22110, 22114, 'M2211', 1)")
+
+        Dim linhas = JArray.Parse(api.Postar("ManutencaoPatrimonio/ConsultaPatrimonioManutencao", "{""codigo_empresa"":22110,""codigo_obra"":""M2211"",""descricao_patrimonio"":""Grua%""}"))(0).First.First.Skip(1)
+        Assert.Equal({"A1 7", "A2 null"}, linhas.Select(Function(l) $"{l("CodPat_Pat")} {l("Locacao")}").OrderBy(Function(c) c))
+    End Sub
+
     ''' <summary>An item of a maintenance with a service linked to it can't be deleted, and the answer says so; one with nothing linked can.</summary>
     <Fact>
     Public Sub ItemComServicoVinculadoNaoPodeSerExcluido()
