@@ -44,4 +44,28 @@ Public Class RevisaoGeralTests
 
         Assert.Equal(0, CInt(api.Executar("SELECT COUNT(*) FROM RevisaoGeral WHERE Codigo_RevGer = 11000")))
     End Sub
+
+    ''' <summary>
+    ''' Revisions by code and by a description pattern; a revision's items with their input, subgroup and unit descriptions,
+    ''' all of them or one by its code.
+    ''' </summary>
+    <Fact>
+    Public Sub RevisoesEItensComAsDescricoes()
+        api.Executar("INSERT INTO RevisaoGeral (Codigo_RevGer, Descricao_RevGer) VALUES (22200, 'Revisao 22200 km'), (22201, 'Revisao 22201 horas'), (22202, 'Lavagem 22202')")
+        api.Executar("INSERT INTO InsumosGeral (Cod_ins, Descr_ins) VALUES ('O22200', 'Oleo'), ('F22200', 'Filtro')")
+        api.Executar("INSERT INTO Unidade (Cod_Un, Descricao_Un) VALUES ('L2220', 'Litro'), ('P2220', 'Peca')")
+        api.Executar("INSERT INTO SubGrupoPatrimonio (Codigo_SubGrPat, Descricao_SubGrPat) VALUES (22200, 'Motores 22200')")
+        api.Executar("INSERT INTO ItensRevisaoGeral (Codigo_ItemRevGer, CodRevGer_ItemRevGer, CodIns_ItemRevGer, Quantidade_ItemRevGer, CodUn_ItemRevGer, CodSubGrPat_ItemRevGer) VALUES " &
+                     "(1, 22200, 'O22200', 4, 'L2220', 22200), (2, 22200, 'F22200', 1, 'P2220', 22200)")
+        Dim linhas = Function(rota As String, json As String) Newtonsoft.Json.Linq.JArray.Parse(api.Postar("RevisaoGeral/" & rota, json))(0).First.First.Skip(1)
+        Dim revisoes = Function(consultarPor As Integer, filtro As String) linhas("ConsultarRevisao", $"{{""consultar_por"":{consultarPor},""filtro_pesquisa"":""{filtro}""}}").
+            Select(Function(l) CInt(l("Codigo_RevGer"))).OrderBy(Function(c) c)
+        Dim itens = Function(tipo As Integer) linhas("ConsultarItensRevisaoGeral", $"{{""tipo_consulta"":{tipo},""codigo_revisao"":22200,""codigo_item"":2}}").
+            Select(Function(l) $"{l("Descr_ins")} {l("Descricao_SubGrPat")} {l("Descricao_Un")}").OrderBy(Function(c) c)
+
+        Assert.Equal({22202}, revisoes(0, "22202"))
+        Assert.Equal({22200, 22201}, revisoes(1, "Revisao 2220%"))
+        Assert.Equal({"Filtro Motores 22200 Peca", "Oleo Motores 22200 Litro"}, itens(0))
+        Assert.Equal({"Filtro Motores 22200 Peca"}, itens(1))
+    End Sub
 End Class
