@@ -54,4 +54,23 @@ Public Class RevisaoPatrimonioTests
         Assert.Equal(0, CInt(api.Executar("SELECT COUNT(*) FROM ItensRevisaoPatrimonio WHERE NumPat_ItensRevPat = 11000")))
         Assert.Equal(0, CInt(api.Executar("SELECT COUNT(*) FROM RevisaoPatrimonio WHERE NumPat_RevPat = 11000")))
     End Sub
+
+    ''' <summary>
+    ''' An asset's revisions come with the general revision's description and the asset's input: all of them, those whose
+    ''' description matches a pattern, and all but one revision code.
+    ''' </summary>
+    <Fact>
+    Public Sub RevisoesDoAtivoComAsDescricoes()
+        api.Executar("INSERT INTO InsumosGeral (Cod_ins, Descr_ins) VALUES ('T22300', 'Trator 22300')")
+        api.Executar("INSERT INTO Patrimonio (Num_Pat, Empresa_Pat, Obra_Pat, CodPat_Pat, CodIns_Pat) VALUES (22300, 22300, 'R2230', 'TR1', 'T22300')")
+        api.Executar("INSERT INTO RevisaoGeral (Codigo_RevGer, Descricao_RevGer) VALUES (22300, 'Revisao 250h'), (22301, 'Revisao 500h'), (22302, 'Lavagem')")
+        api.Executar("INSERT INTO RevisaoPatrimonio (NumPat_RevPat, CodRevGer_RevPat) VALUES (22300, 22300), (22300, 22301), (22300, 22302), (22301, 22300)")
+        Dim revisoes = Function(consultarPor As Integer, param2 As String) Newtonsoft.Json.Linq.JArray.Parse(api.Postar("RevisaoPatrimonio/ConsultarDadosRevisaoPatrimonio",
+            $"{{""consultar_por"":{consultarPor},""valor_param1"":""22300"",""valor_param2"":""{param2}""}}"))(0)("RevisaoPatrimonio").Skip(1).
+            Select(Function(l) $"{l("CodRevGer_RevPat")} {l("Descricao_RevGer")} {l("Descr_ins")} {l("CodPat_Pat")}").OrderBy(Function(c) c)
+
+        Assert.Equal({"22300 Revisao 250h Trator 22300 TR1", "22301 Revisao 500h Trator 22300 TR1", "22302 Lavagem Trator 22300 TR1"}, revisoes(1, ""))
+        Assert.Equal({"22300", "22301"}, revisoes(2, "Revisao%").Select(Function(r) r.Split(" "c)(0)))
+        Assert.Equal({"22301", "22302"}, revisoes(4, "22300").Select(Function(r) r.Split(" "c)(0)))
+    End Sub
 End Class
