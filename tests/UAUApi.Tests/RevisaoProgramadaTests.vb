@@ -1,3 +1,5 @@
+Imports Newtonsoft.Json.Linq
+
 <Collection("Api")>
 Public Class RevisaoProgramadaTests
     Private ReadOnly api As ApiFixture
@@ -78,5 +80,41 @@ Public Class RevisaoProgramadaTests
         Dim gerada = Function(numero As Integer) api.Postar("RevisaoProgramada/ManutencaoGerada", "{""numero_revisao"":" & numero & ",""codigo_revisao"":11012,""numero_patrimonio"":11012}")
 
         Assert.Equal({"true", "false"}, {gerada(1), gerada(2)})
+    End Sub
+
+    ''' <summary>
+    ''' Programmed revisions by plate, status, expected-date range, company and work, or by asset, with the plate and the input's
+    ''' description; one by its key (as one object and as rows with the general revision's description); and its items, or the
+    ''' asset revision's items when it has none of its own.
+    ''' </summary>
+    <Fact>
+    Public Sub RevisoesProgramadasPelosFiltrosPelaChaveEItens()
+        For Each comando In {
+            "INSERT INTO InsumosGeral (Cod_ins, Descr_ins) VALUES ('I22400', 'Caminhao 22400'), ('O22400', 'Oleo 22400'), ('F22400', 'Filtro 22400')",
+            "INSERT INTO Unidade (Cod_Un, Descricao_Un) VALUES ('L2240', 'Litro')",
+            "INSERT INTO SubGrupoPatrimonio (Codigo_SubGrPat, Descricao_SubGrPat) VALUES (22400, 'Motores 22400')",
+            "INSERT INTO RevisaoGeral (Codigo_RevGer, Descricao_RevGer) VALUES (22400, 'Troca de oleo 22400')",
+            "INSERT INTO Patrimonio (Num_Pat, Empresa_Pat, Obra_Pat, CodIns_Pat, CodPat_Pat) VALUES (22400, 22400, 'R2240', 'I22400', 'C1'), (22401, 22400, 'R2240', 'I22400', 'C2')",
+            "INSERT INTO Equipamento (NumPat_Equ, Placa_Equ) VALUES (22400, 'PLC2240'), (22401, 'PLD2240')",
+            "INSERT INTO RevisaoProgramada (NumPat_RevProg, CodRevPat_RevProg, Num_RevProg, Programacao_RevProg, Status_RevProg, DataPrevista_RevProg) VALUES " &
+                "(22400, 22400, 1, 0, 2, '2024-06-10'), (22400, 22400, 2, 0, 0, '2024-06-30'), (22400, 22400, 3, 0, 2, '2024-08-01'), (22401, 22400, 1, 0, 2, '2024-06-10')",
+            "INSERT INTO ItensRevisaoProgramada (CodRevProg_ItensRevProg, NumPat_ItensRevProg, NumRevProg_ItensRevProg, NumSeq_ItensRevProg, CodIns_ItensRevProg, Quantidade_ItensRevProg, CodUn_ItensRevProg, CodSubGrPat_ItensRevProg, Origem_ItensRevProg) VALUES (22400, 22400, 1, 1, 'O22400', 20, 'L2240', 22400, 1)",
+            "INSERT INTO ItensRevisaoPatrimonio (NumPat_ItensRevPat, CodRevGer_ItensRevPat, NumSeq_ItensRevPat, CodIns_ItensRevPat, Quantidade_ItensRevPat, CodUn_ItensRevPat, CodSubGrPat_ItensRevPat) VALUES (22400, 22400, 1, 'F22400', 1, 'L2240', 22400)"}
+            api.Executar(comando)
+        Next
+        Dim linhas = Function(rota As String, json As String) JArray.Parse(api.Postar("RevisaoProgramada/" & rota, json))(0).First.First.Skip(1)
+        Dim revisoes = Function(filtros As String) linhas("ConsultarRevisaoProgramada", "{" & filtros & "}").Select(Function(l) $"{l("NumPat_RevProg")}/{l("Num_RevProg")} {l("Placa_Equ")} {l("Descr_ins")}")
+        Dim itens = Function(numero As Integer) linhas("ConsultarItensRevisao", "{""item_revisao"":{""codrevprog_itensrevprog"":22400,""numpat_itensrevprog"":22400,""numrevprog_itensrevprog"":" & numero & "}}").
+            Select(Function(l) $"{CType(l, JObject).Properties().First(Function(c) c.Name.StartsWith("CodIns_")).Value} {l("Descr_ins")} {l("Descricao_Un")} {l("Descricao_SubGrPat")}")
+
+        Assert.Equal({"22400/1 PLC2240 Caminhao 22400"}, revisoes("""placa"":""PLC2240"",""status"":""2"",""dataprev_inicio"":""2024-06-01"",""dataprev_fim"":""2024-06-30"",""codigo_empresa"":22400,""codigo_obra"":""R2240"""))
+        Assert.Equal({"22401/1 PLD2240 Caminhao 22400"}, revisoes("""numero_patrimonio"":""22401"""))
+
+        Dim chave = "{""numero_revisao"":1,""codigo_revisao"":22400,""numero_patrimonio"":22400}"
+        Assert.Equal("2024-06-10", JObject.Parse(api.Postar("RevisaoProgramada/ConsultarRevisaoProgramadaPorChave", chave)).Value(Of Date)("dataprevista_revprog").ToString("yyyy-MM-dd"))
+        Assert.Equal({"PLC2240 Troca de oleo 22400 R2240"}, linhas("ObterRevisaoProgramadaPorChave", chave).Select(Function(l) $"{l("Placa_Equ")} {l("Descricao_RevGer")} {l("Obra_Pat")}"))
+
+        Assert.Equal({"O22400 Oleo 22400 Litro Motores 22400"}, itens(1))
+        Assert.Equal({"F22400 Filtro 22400 Litro Motores 22400"}, itens(2))
     End Sub
 End Class
