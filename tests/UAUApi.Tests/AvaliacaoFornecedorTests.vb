@@ -61,4 +61,42 @@ Public Class AvaliacaoFornecedorTests
 
         Assert.Equal("NF 11115 2 3", api.Executar("SELECT Doc_AvalFor + ' ' + CAST(TipoAval_AvalFor AS VARCHAR) + ' ' + CAST(LocalOrigem_AvalFor AS VARCHAR) FROM AvalFornecedor WHERE Emp_AvalFor = 11114 AND CodPes_AvalFor = 11115 AND Num_AvalFor = 3"))
     End Sub
+
+    ''' <summary>A supplier's evaluations of an origin not yet delivered, of one company; delivered ones and other origins are left out.</summary>
+    <Fact>
+    Public Sub AvaliacoesNaoEntreguesDaOrigem()
+        api.Executar("INSERT INTO AvalFornecedor (Num_AvalFor, CodPes_AvalFor, Emp_AvalFor, Origem_AvalFor, Entregue_AvalFor) VALUES " &
+                     "(1, 22500, 22500, 'COTACAO 22500', 0), (2, 22500, 22500, 'COTACAO 22500', 1), (3, 22500, 22500, 'COTACAO 22501', 0), (1, 22500, 22501, 'COTACAO 22500', 0)")
+
+        Dim linhas = Newtonsoft.Json.Linq.JArray.Parse(api.Postar("AvaliacaoFornecedor/ConsultarAvalFornecedorPorOrigem", "{""cod_fornecedor"":""22500"",""cod_empresa"":""22500"",""origem"":""COTACAO 22500""}"))(0).First.First.Skip(1)
+        Assert.Equal({"1"}, linhas.Select(Function(l) CStr(l("Num_AvalFor"))))
+    End Sub
+
+    ''' <summary>
+    ''' A supplier's processes of a work not yet evaluated, with their type and invoice, in a date range; an evaluated one, one
+    ''' out of the range and another supplier's are left out.
+    ''' </summary>
+    <Fact>
+    Public Sub ProcessosDoFornecedorAindaNaoAvaliados()
+        api.Executar("INSERT INTO Dados_Proc (Empresa_proc, Obra_Proc, Num_Proc, CodForn_Proc, Data_Proc, TipoDoc_Proc) VALUES " &
+                     "(22510, 'A2251', 1, 22510, '2024-03-05', 1), (22510, 'A2251', 2, 22510, '2024-03-06', 0), (22510, 'A2251', 3, 22510, '2024-05-06', 0), (22510, 'A2251', 4, 22511, '2024-03-06', 0)")
+        api.Executar("INSERT INTO Parc_Proc (Empresa_proc, Obra_Proc, Num_Proc, NumParc_Proc, DocFiscal_Proc, StatusParc_proc) VALUES " &
+                     "(22510, 'A2251', 1, 1, 'NF1', 0), (22510, 'A2251', 2, 1, 'NF2', 0), (22510, 'A2251', 3, 1, 'NF3', 0), (22510, 'A2251', 4, 1, 'NF4', 0)")
+        api.Executar("INSERT INTO AvalFornecedor (Num_AvalFor, CodPes_AvalFor, Emp_AvalFor, CodObr_AvalFor, ProcCont_AvalFor) VALUES (1, 22510, 22510, 'A2251', 2)")
+
+        Dim linhas = Newtonsoft.Json.Linq.JArray.Parse(api.Postar("AvaliacaoFornecedor/ConsultarProcessosAvalFornecedor",
+            "{""cod_empresa"":22510,""cod_obra"":""A2251"",""cod_fornecedor"":22510,""data_inicial"":""2024-03-01"",""data_final"":""2024-03-31""}"))(0).First.First.Skip(1)
+        Assert.Equal({"1 1 - Processo de Pagamento NF1"}, linhas.Select(Function(l) $"{l("Num_Processo")} {l("Tipo")} {l("NotaFiscal")}"))
+    End Sub
+
+    ''' <summary>An evaluation has a questionnaire linked when a form of the screen holds one under its identifier.</summary>
+    <Fact>
+    Public Sub AvaliacaoComQuestionarioDoFormulario()
+        api.Executar("INSERT INTO Formulario (Num_Form, Descr_Form) VALUES (22520, 'Entrega')")
+        api.Executar("INSERT INTO FormTipoPesq (NumForm_ftp, CodFrm_ftp) VALUES (22520, 'FRM22520')")
+        api.Executar("INSERT INTO Questionario (NumForm_Quest, Identificador_Quest) VALUES (22520, 'AVALFOR 1-22520-22520')")
+        Dim vinculado = Function(identificador As String) api.Postar("AvaliacaoFornecedor/AvaliacaoComQuestionarioVinculado", $"{{""codigo_form"":""FRM22520"",""ident_quest"":""{identificador}""}}")
+
+        Assert.Equal({"true", "false"}, {vinculado("AVALFOR 1-22520-22520"), vinculado("AVALFOR 2-22520-22520")})
+    End Sub
 End Class
