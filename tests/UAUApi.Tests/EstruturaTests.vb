@@ -57,4 +57,45 @@ Public Class EstruturaTests
         Assert.Contains("Tipo: GESTÃO", texto)
         Assert.Equal("E17501|1", api.Executar("SELECT MIN(Codigo_cger) + '|' + CAST(COUNT(*) AS VARCHAR(3)) FROM ItensDeEstrutura WHERE Codigo_cger IN ('E17500', 'E17501')"))
     End Sub
+
+    ''' <summary>
+    ''' The structures are listed once each with their description; a structure's items come as a tree, each level under
+    ''' the sequence it extends, with the item's description.
+    ''' </summary>
+    <Fact>
+    Public Sub EstruturasEItensEmArvore()
+        api.Executar("INSERT INTO ItensDeEstrutura (Codigo_cger, Desc_cger, AtInat_cger) VALUES ('B22700', 'Bloco', 0), ('P22700', 'Pavimento', 0), ('A22700', 'Apartamento', 0)")
+        api.Executar("INSERT INTO Estruturas (CodEstru_Est, Sequencia_Est, Tipo_Est, Descricao_Est, CodItem_Est) VALUES " &
+                     "(22700, '1', 0, 'Torre 22700', 'B22700'), (22700, '1.1', 0, 'Torre 22700', 'P22700'), (22700, '1.1.1', 1, 'Torre 22700', 'A22700'), (22700, '2', 0, 'Torre 22700', 'B22700')")
+
+        Assert.Equal({"Torre 22700"}, JArray.Parse(api.Postar("Estrutura/RetornarEstruturas", "{}")).Where(Function(e) CInt(e("Codigo")) = 22700).Select(Function(e) CStr(e("Descricao"))))
+        Dim arvore = Function(itens As JToken) String.Join(",", itens.Select(Function(i) $"{i("SequenciaEstrutura")} {i("DescricaoItem")}" &
+            If(i("Filhos").Any(), "(" & CStr(i("Filhos").Select(Function(f) $"{f("SequenciaEstrutura")}/{f("Filhos").Count()}").Single()) & ")", "")))
+        Assert.Equal("1 Bloco(1.1/1),2 Bloco", arvore(JArray.Parse(api.Postar("Estrutura/RetornarItensEstrutura", "{""Codigo"":22700}"))))
+    End Sub
+
+    ''' <summary>
+    ''' The structured items of a company/work's contracts, each contract item once with its contract, work and descriptions; and
+    ''' one contract's items each with its structure tree.
+    ''' </summary>
+    <Fact>
+    Public Sub EstruturasDosContratos()
+        For Each comando In {
+            "INSERT INTO Empresas (Codigo_emp, Desc_emp) VALUES (22710, 'Empresa 22710')",
+            "INSERT INTO Obras (Empresa_obr, Cod_obr, Descr_obr) VALUES (22710, 'C2271', 'Obra 22710')",
+            "INSERT INTO Contratos (Empresa_cont, Cod_cont, Obra_cont, Objeto_cont) VALUES (22710, 1, 'C2271', 'Reforma'), (22710, 2, 'C2271', 'Pintura')",
+            "INSERT INTO ItensContrato (Empresa_itens, Contrato_itens, Item_itens, Descr_itens) VALUES (22710, 1, 1, 'Alvenaria'), (22710, 2, 1, 'Massa')",
+            "INSERT INTO ItensDeEstrutura (Codigo_cger, Desc_cger, AtInat_cger) VALUES ('B22710', 'Bloco', 0), ('P22710', 'Pavimento', 0)",
+            "INSERT INTO EstruturaContrato (Empresa_est, Contrato_est, Item_est, Serv_est, Sequencia_est, Tipo_est, CodItem_est) VALUES " &
+                "(22710, 1, 1, 'S1', '1', 0, 'B22710'), (22710, 1, 1, 'S1', '1.1', 1, 'P22710'), (22710, 2, 1, 'S2', '1', 0, 'B22710')"}
+            api.Executar(comando)
+        Next
+
+        Dim listagem = JArray.Parse(api.Postar("Estrutura/RetornarListagemEstruturasContratos", "{""EmpresasObras"":[""22710|C2271""],""Contratos"":[""22710|1""]}"))
+        Assert.Equal({"1 Reforma 1 S1 Alvenaria C2271 Obra 22710"}, listagem.Select(Function(c) $"{c("CodigoContrato")} {c("DescricaoContrato")} {c("ItemContrato")} {c("CodigoServico")} {c("DescricaoItemServico")} {c("CodigoObra")} {c("DescricaoObra")}"))
+
+        Dim contrato = JArray.Parse(api.Postar("Estrutura/RetornarEstruturasContratos", "{""Empresa"":22710,""Contrato"":1,""ItemContrato"":0}")).Single()
+        Assert.Equal("Alvenaria: 1 Bloco > 1.1 Pavimento", $"{contrato("DescricaoItemServico")}: " & String.Join(" > ", {contrato("Itens").Single(), contrato("Itens").Single()("Itens").Single()}.
+            Select(Function(i) $"{i("SequenciaEstrutura")} {i("DescricaoItem")}")))
+    End Sub
 End Class
