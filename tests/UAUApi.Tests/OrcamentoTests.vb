@@ -224,4 +224,61 @@ Public Class OrcamentoTests
         Dim linhas = Linq.JArray.Parse(api.Postar("Orcamento/ConsultarServicoOrcadoDesintegrado", "{""empresa"":16005,""obra"":""O1605"",""numOrcamento"":1}"))
         Assert.Equal({"S1"}, linhas.Select(Function(l) CStr(l("Serv_pla"))))
     End Sub
+
+    ''' <summary>
+    ''' The budget export gives each service (item lines left out) once per structure with the structure's quantity and name,
+    ''' or once with its own quantity; the paged export gives a page of those rows and the number of pages.
+    ''' </summary>
+    <Fact>
+    Public Sub ExportacaoDoOrcamentoPorEstruturaEPaginada()
+        api.Executar("INSERT INTO Planilha (Empresa_pla, Obra_pla, NumOrca_pla, Serv_pla, Item_pla, Qdade_pla, Descr_pla) VALUES " &
+                     "(22800, 'O2280', 1, '-1', '01', 0, 'Torre'), (22800, 'O2280', 1, 'S1', '01.01', 7, 'Alvenaria'), (22800, 'O2280', 1, 'S2', '01.02', 10, 'Pintura')")
+        api.Executar("INSERT INTO ItensDeEstrutura (Codigo_cger, Desc_cger, AtInat_cger) VALUES ('E22800', 'Pavimento 22800', 0)")
+        api.Executar("INSERT INTO EstruturaOrca (Empresa_eo, Obra_eo, NumOrca_eo, Item_eo, Serv_eo, Sequencia_eo, Qtde_eo, CodItem_eo, Tipo_eo) VALUES " &
+                     "(22800, 'O2280', 1, '01.01', 'S1', '1', 3, 'E22800', 1), (22800, 'O2280', 1, '01.01', 'S1', '2', 4, 'E22800', 1)")
+        Dim linha = Function(l As Linq.JToken) $"{l("CodigoServico")} {l("Sequencia")} {CInt(l("Quantidade"))} {l("Estrutura")}"
+
+        Assert.Equal({"S1 1 3 Pavimento 22800", "S1 2 4 Pavimento 22800", "S2  10 "},
+                     Linq.JArray.Parse(api.Postar("Orcamento/ExportarOrcamentoEstrutura", "{""empresa"":22800,""obra"":""O2280"",""orcamento"":1}")).Select(linha))
+        Dim pagina = Linq.JObject.Parse(api.Postar("Orcamento/ExportarOrcamentoEstruturaPaginada", "{""empresa"":22800,""obra"":""O2280"",""orcamento"":1,""Page"":2,""PageSize"":2}"))
+        Assert.Equal("2 2 S2  10 ", $"{pagina("Page")} {pagina("TotalPage")} " & String.Join(",", pagina("Lista").Select(linha)))
+    End Sub
+
+    ''' <summary>
+    ''' One line of a budget by its key: the service's sheet line (or by its external code, the other fields aside), its schedule in a period, a
+    ''' structure line by sequence, and the inputs of one of the budget's compositions.
+    ''' </summary>
+    <Fact>
+    Public Sub LinhasDoOrcamentoPelaChave()
+        For Each comando In {
+            "INSERT INTO Planilha (Empresa_pla, Obra_pla, NumOrca_pla, Serv_pla, Item_pla, Qdade_pla, Descr_pla, CodExternoInteg_pla) VALUES (22810, 'O2281', 1, 'S1', '01', 7, 'Alvenaria', 'X22810'), (22810, 'O2281', 1, 'S2', '02', 9, 'Pintura', NULL)",
+            "INSERT INTO PlanilhaCronograma (Empresa_plm, Obra_plm, NumOrca_plm, Serv_plm, Item_plm, Periodo_plm, Qtde_plm) VALUES (22810, 'O2281', 1, 'S1', '01', '2024-03-01', 2), (22810, 'O2281', 1, 'S1', '01', '2024-04-01', 5)",
+            "INSERT INTO EstruturaOrca (Empresa_eo, Obra_eo, NumOrca_eo, Item_eo, Serv_eo, Sequencia_eo, Qtde_eo) VALUES (22810, 'O2281', 1, '01', 'S1', '1', 3), (22810, 'O2281', 1, '01', 'S1', '1.1', 1)",
+            "INSERT INTO CInsOrca (Empresa_cio, Obra_cio, NumOrca_cio, Comp_cio, Ins_cio, Coef_cio) VALUES (22810, 'O2281', 1, 'S1', 'I1', 2), (22810, 'O2281', 1, 'S1', 'I2', 3), (22810, 'O2281', 1, 'S2', 'I3', 4)"}
+            api.Executar(comando)
+        Next
+        Dim chave = "{""empresa"":22810,""obra"":""O2281"",""numOrcamento"":1,""item"":""01"",""servico"":""S1"""
+        Dim coluna = Function(rota As String, json As String, nome As String) String.Join(",", Linq.JArray.Parse(api.Postar("Orcamento/" & rota, json)).Skip(1).Select(Function(l) CStr(l(nome))))
+
+        Assert.Equal("7", coluna("ConsultarServicoOrcamentoPorChave", chave & "}", "Qdade_pla"))
+        Assert.Equal("Alvenaria", coluna("ConsultarServicoOrcamentoPorChave", chave.Replace("S1", "S2") & ",""codExternoIntegracao"":""X22810""}", "Descr_pla"))
+        Assert.Equal("5", coluna("ConsultarPlanilhaCronogramaPorChave", chave & ",""periodo"":""2024-04-01""}", "Qtde_plm"))
+        Assert.Equal("1", coluna("ConsultarEstruturaOrcaPorChave", chave & ",""sequencia"":""1.1""}", "Qtde_eo"))
+        Assert.Equal("I1,I2", coluna("ConsultarInsumosPorChave", "{""empresa"":22810,""obra"":""O2281"",""orcamento"":1,""composicao"":""S1""}", "Ins_cio"))
+    End Sub
+
+    ''' <summary>
+    ''' Altering a budget service takes the signed-in user, which the API without its sign-in handler can't give: the change is
+    ''' refused for want of a user and the quantity stays.
+    ''' </summary>
+    <Fact>
+    Public Sub AlterarServicoSemUsuarioLogadoERecusado()
+        api.Executar("INSERT INTO Planilha (Empresa_pla, Obra_pla, NumOrca_pla, Serv_pla, Item_pla, Qdade_pla) VALUES (22820, 'O2282', 1, 'S1', '01', 7)")
+
+        Dim resposta = api.Cliente.PostAsync("api/v1/Orcamento/AlterarServicoOrcamento", New StringContent(
+            "{""empresa"":22820,""obra"":""O2282"",""numOrcamento"":1,""item"":""01"",""servico"":""S1"",""usuario"":""API"",""quantidade"":9}", Text.Encoding.UTF8, "application/json")).Result
+        Assert.Equal(Net.HttpStatusCode.BadRequest, resposta.StatusCode)
+        Assert.Contains("O usuário deve ser informado.", resposta.Content.ReadAsStringAsync().Result)
+        Assert.Equal(7, CInt(api.Executar("SELECT Qdade_pla FROM Planilha WHERE Empresa_pla = 22820")))
+    End Sub
 End Class
