@@ -50,6 +50,7 @@ namespace SqlServerStandIn
         private int _tranCount;
         private bool _writing; // the transaction has taken SQLite's write lock (at its first statement other than a SELECT)
         private long _descriptor;
+        private string _bulkTable; // the table of the last INSERT BULK, whose rows come next
         private static long _nextDescriptor;
         public string LastError;
 
@@ -306,12 +307,20 @@ namespace SqlServerStandIn
                 string name = string.Join("", s.Skip(at).TakeWhile(t => t.Kind == TokenKind.Word || t.Kind == TokenKind.Name || t.IsSymbol(".")).Select(t => t.Text));
                 string proc = name.Substring(name.LastIndexOf('.') + 1);
                 if (proc.Equals("sp_setapprole", StringComparison.OrdinalIgnoreCase) || proc.Equals("sp_unsetapprole", StringComparison.OrdinalIgnoreCase)) return;
+                if (proc.Equals("sp_tablecollations_100", StringComparison.OrdinalIgnoreCase) && s.Count > at + 1) { TableCollations(s.Last().Text, output, done); return; }
                 throw new SqlServerError(2812, "Could not find stored procedure '" + name + "'.");
             }
             // SQL Server's BEGIN TRAN takes no lock: SQLite's one write lock is taken at the transaction's first write, so
             // another connection may write before it (a number handed out on a connection of its own).
             if (_tranCount > 0 && !_writing && !first.Is("SELECT")) { Run("BEGIN IMMEDIATE"); _writing = true; }
             if (first.Is("SELECT") && SelectInto(s, vars, output, done)) return;
+            if (first.Is("INSERT") && s.Count > 2 && s[1].Is("BULK"))
+            {
+                // INSERT BULK table (columns) [WITH (...)]: the rows come in the bulk load message that follows.
+                string table = string.Join("", s.Skip(2).TakeWhile(t => !t.IsSymbol("(")).Select(t => t.Text));
+                _bulkTable = table.Substring(table.LastIndexOf('.') + 1).Trim('[', ']');
+                return;
+            }
             if (first.Is("INSERT")) s = InsertColumns(s);
 
             // SELECT @a = x, @b = y FROM ...: the last row's values go to the variables.
@@ -402,7 +411,8 @@ namespace SqlServerStandIn
                             try { decl = (types ?? (types = Types(vars))).Column(s, i, reader.GetName(i)) ?? decl; } catch (Exception) { }
                         columns.Add(SqlValues.ColumnFor(reader.GetName(i), decl, rows.Select(r => r[index])));
                     }
-                    if (_browse) AddBrowseInfo(reader, columns);
+                    if (_browse || _formatOnly) AddBrowseInfo(reader, columns);
+                    if (_formatOnly) for (int i = 0; i < columns.Count; i++) columns[i].Declared = FullDeclared(reader, i);
                     output.ColMetadata(columns);
                     if (_browse) output.BrowseInfo(columns);
                     if (_formatOnly) rows.Clear();
@@ -415,6 +425,76 @@ namespace SqlServerStandIn
                     bool counts = command != 0 && !_noCount;
                     output.Done(0x01 | (counts ? 0x10 : 0), command, counts ? Math.Max(0, reader.RecordsAffected) : 0, done);
                 }
+            }
+        }
+
+        /// <summary>sp_tablecollations_100 N'[schema].[table]': each column of the table with the collation of its text (SqlBulkCopy asks
+        /// for it before a bulk load).</summary>
+        private void TableCollations(string name, TokenWriter output, byte done)
+        {
+            string table = name.Substring(name.LastIndexOf('.') + 1).Trim('[', ']');
+            var columns = new List<Column>
+            {
+                new Column { Name = "colid", Kind = ColumnKind.Int }, new Column { Name = "name", Kind = ColumnKind.NVarChar },
+                new Column { Name = "tds_collation_100", Kind = ColumnKind.VarBinary }, new Column { Name = "collation_name", Kind = ColumnKind.NVarChar }
+            };
+            var rows = new List<object[]>();
+            using (var cmd = _db.CreateCommand())
+            {
+                cmd.CommandText = "SELECT cid + 1, name, upper(type) FROM pragma_table_info(@t) ORDER BY cid";
+                cmd.Parameters.AddWithValue("@t", table);
+                using (var reader = cmd.ExecuteReader())
+                    while (reader.Read())
+                    {
+                        bool text = reader.GetString(2).Contains("CHAR") || reader.GetString(2).Contains("TEXT");
+                        rows.Add(new object[] { reader.GetInt64(0), reader.GetString(1), text ? new byte[] { 0x09, 0x04, 0xD0, 0x00, 0x34 } : null,
+                            text ? "SQL_Latin1_General_CP1_CI_AS" : null });
+                    }
+            }
+            if (rows.Count == 0) throw new SqlServerError(208, "Invalid object name '" + name + "'.");
+            output.ColMetadata(columns);
+            foreach (var row in rows) output.Row(columns, row);
+            output.Done(0x01 | (_noCount ? 0 : 0x10), 0xC1, rows.Count, done);
+        }
+
+        /// <summary>A bulk load's rows (TDS message 0x07) go into the table of the INSERT BULK before it, all or none.</summary>
+        public void BulkLoad(IList<string> columns, IList<object[]> rows, TokenWriter output)
+        {
+            string table = _bulkTable;
+            _bulkTable = null;
+            try
+            {
+                if (table == null) throw new SqlServerError(4804, "While reading current row from host, a premature end-of-message was encountered.");
+                if (_tranCount > 0 && !_writing) { Run("BEGIN IMMEDIATE"); _writing = true; }
+                Run("SAVEPOINT bulkload");
+                try
+                {
+                    using (var cmd = _db.CreateCommand())
+                    {
+                        cmd.CommandText = "INSERT INTO [" + table + "] (" + string.Join(", ", columns.Select(c => "[" + c + "]")) + ") VALUES ("
+                            + string.Join(", ", columns.Select((c, i) => "@p" + i)) + ")";
+                        foreach (var row in rows)
+                        {
+                            cmd.Parameters.Clear();
+                            for (int i = 0; i < row.Length; i++) cmd.Parameters.AddWithValue("@p" + i, SqlValues.ToSqlite(row[i]));
+                            cmd.ExecuteNonQuery();
+                        }
+                    }
+                    Run("RELEASE bulkload");
+                }
+                catch (Exception)
+                {
+                    Run("ROLLBACK TO bulkload");
+                    Run("RELEASE bulkload");
+                    throw;
+                }
+                output.Done(0x10, 0, rows.Count);
+            }
+            catch (Exception ex)
+            {
+                var e = Map(ex);
+                output.Error(e.Number, e.Message, 16);
+                output.Done(0x02, 0, 0);
             }
         }
 

@@ -201,7 +201,8 @@ namespace SqlServerStandIn
                 tokens[i] = new SqlToken(TokenKind.String, SqlValues.FormatDate(t));
             }
             if (tokens.Count > 2 && tokens[0].Is("CREATE") && tokens[1].Is("TABLE")) tokens = CreateTable(tokens);
-            if (tokens.Count > 3 && tokens[0].Is("CREATE") && tokens[1].Is("TABLE") && tokens[2].Text.StartsWith("#"))
+            // A #table is the session's own; a ##table (global) is seen by every session, so it stands in the database.
+            if (tokens.Count > 3 && tokens[0].Is("CREATE") && tokens[1].Is("TABLE") && tokens[2].Text.StartsWith("#") && !tokens[2].Text.StartsWith("##"))
                 tokens.Insert(1, new SqlToken(TokenKind.Word, "TEMP"));
             for (int i = 0; i < tokens.Count; i++)
                 if (tokens[i].Kind == TokenKind.Word && tokens[i].Text.StartsWith("#")) tokens[i] = new SqlToken(TokenKind.Name, tokens[i].Text);

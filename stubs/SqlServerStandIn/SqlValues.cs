@@ -191,13 +191,15 @@ namespace SqlServerStandIn
             }
         }
 
-        /// <summary>OBJECT_ID: the table's or view's rowid in sqlite_master (tempdb's: the session's temporary tables), or NULL when there is none.</summary>
+        /// <summary>OBJECT_ID: the table's or view's rowid in sqlite_master (tempdb's: the session's temporary tables, and the global ##tables in
+        /// the database), or NULL when there is none.</summary>
         private static long? ObjectId(SqliteConnection c, object name)
         {
             if (name == null || name is DBNull) return null;
             string n = ToText(name);
-            string schema = n.StartsWith("tempdb.", StringComparison.OrdinalIgnoreCase) ? "temp" : "main";
+            bool tempdb = n.StartsWith("tempdb.", StringComparison.OrdinalIgnoreCase);
             n = n.Substring(n.LastIndexOf('.') + 1).Trim('[', ']', '"');
+            string schema = tempdb && !n.StartsWith("##") ? "temp" : "main";
             using (var cmd = c.CreateCommand())
             {
                 cmd.CommandText = "SELECT rowid FROM " + schema + ".sqlite_master WHERE type IN ('table', 'view') AND name = @n COLLATE NOCASE";

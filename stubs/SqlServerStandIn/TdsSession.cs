@@ -1,8 +1,9 @@
 // Stands in for Microsoft SQL Server's side of one TDS 7.x connection: pre-login (no encryption), login7,
-// SQL batches, RPC requests (sp_executesql, sp_setapprole, other procedures) and transaction manager requests.
+// SQL batches, RPC requests (sp_executesql, sp_setapprole, other procedures), bulk loads and transaction manager requests.
 using System;
 using System.Collections.Generic;
 using System.IO;
+using System.Linq;
 using System.Net.Sockets;
 using System.Text;
 
@@ -43,6 +44,7 @@ namespace SqlServerStandIn
                             case 0x01: Batch(message, output); break;
                             case 0x03: Rpc(message, output); break;
                             case 0x0E: TransactionManager(message, output); break;
+                            case 0x07: BulkLoad(message, output); break;
                             case 0x06: output.Done(0x20, 0, 0); break;
                             default: throw new NotSupportedException("TDS message type 0x" + type.ToString("X2") + " is not supported.");
                         }
@@ -190,6 +192,32 @@ namespace SqlServerStandIn
                 output.Error(e.Number, e.Message, 16);
                 output.Done(0x02, 0, 0);
             }
+        }
+
+        /// <summary>A bulk load: COLMETADATA (the columns the client sends, named as the table's), ROW tokens and DONE.</summary>
+        private void BulkLoad(byte[] m, TokenWriter output)
+        {
+            var r = new TdsReader(m, 0);
+            var names = new List<string>();
+            var types = new List<TdsType>();
+            var rows = new List<object[]>();
+            while (r.Position < m.Length)
+            {
+                byte token = r.Byte();
+                if (token == 0x81)
+                    for (int i = r.UInt16(); i > 0; i--)
+                    {
+                        r.Int32(); r.UInt16(); // user type, flags
+                        var type = r.TypeInfo(r.Byte());
+                        if (type.Type == 0x23 || type.Type == 0x63 || type.Type == 0x22) r.Unicode(r.UInt16()); // text, ntext, image: the table's name
+                        types.Add(type);
+                        names.Add(r.Unicode(r.Byte()));
+                    }
+                else if (token == 0xD1) rows.Add(types.Select(t => r.Value(t, true)).ToArray());
+                else if (token == 0xFD) break;
+                else throw new NotSupportedException("Token 0x" + token.ToString("X2") + " is not expected in a bulk load.");
+            }
+            _session.BulkLoad(names, rows, output);
         }
 
         private void Rpc(byte[] m, TokenWriter output)

@@ -5,6 +5,7 @@ using System.Collections.Generic;
 using System.IO;
 using System.Linq;
 using System.Text;
+using System.Text.RegularExpressions;
 
 namespace SqlServerStandIn
 {
@@ -20,6 +21,7 @@ namespace SqlServerStandIn
         public bool Identity;
         public string BaseTable, BaseColumn; // browse information (SET NO_BROWSETABLE ON)
         public bool Key;
+        public string Declared;     // the column's declared type, answered as SQL Server types it (SET FMTONLY ON)
     }
 
     internal sealed class TokenWriter
@@ -127,6 +129,7 @@ namespace SqlServerStandIn
 
         private void TypeInfo(Column c)
         {
+            if (c.Declared != null && DeclaredTypeInfo(c)) return;
             switch (c.Kind)
             {
                 case ColumnKind.Int: B(0x26); B(c.Length); break;
@@ -137,6 +140,51 @@ namespace SqlServerStandIn
                 case ColumnKind.NVarChar: B(0xE7); U16(c.Max ? 0xFFFF : 8000); Raw(Collation); break;
                 case ColumnKind.VarBinary: B(0xA5); U16(c.Max ? 0xFFFF : 8000); break;
             }
+        }
+
+        /// <summary>The TYPE_INFO SQL Server gives a column of the declared type (as a SqlBulkCopy reads it to send its rows in); false for a
+        /// type it doesn't name.</summary>
+        private bool DeclaredTypeInfo(Column c)
+        {
+            var m = Regex.Match(c.Declared, @"^\s*(\w+)\s*(?:\(\s*(\w+)\s*(?:,\s*(\d+)\s*)?\))?");
+            string type = m.Groups[1].Value.ToUpperInvariant().Replace("_REAL", ""); // NUMERIC_REAL: a numeric with REAL affinity in SQLite
+            // CREATE TABLE leaves the (MAX) of VARCHAR(MAX), NVARCHAR(MAX) and VARBINARY(MAX) out.
+            bool max = !m.Groups[2].Success && (type == "VARCHAR" || type == "NVARCHAR" || type == "VARBINARY") || m.Groups[2].Value.Equals("MAX", StringComparison.OrdinalIgnoreCase);
+            int n = m.Groups[2].Success && !max ? int.Parse(m.Groups[2].Value) : 1;
+            switch (type)
+            {
+                case "BIGINT": B(0x26); B(8); break;
+                case "INT": case "INTEGER": B(0x26); B(4); break;
+                case "SMALLINT": B(0x26); B(2); break;
+                case "TINYINT": B(0x26); B(1); break;
+                case "BIT": B(0x68); B(1); break;
+                case "FLOAT": B(0x6D); B(8); break;
+                case "REAL": B(0x6D); B(4); break;
+                case "MONEY": B(0x6E); B(8); break;
+                case "SMALLMONEY": B(0x6E); B(4); break;
+                case "DECIMAL": case "NUMERIC":
+                {
+                    // The length is that of the largest decimal, whatever the precision: SqlClient sends each decimal of a bulk load's rows in
+                    // 17 bytes under the length it was given here.
+                    B(type == "DECIMAL" ? 0x6A : 0x6C); B(17);
+                    B(m.Groups[2].Success ? n : 18); B(m.Groups[3].Success ? int.Parse(m.Groups[3].Value) : 0);
+                    break;
+                }
+                case "DATETIME": B(0x6F); B(8); break;
+                case "SMALLDATETIME": B(0x6F); B(4); break;
+                case "DATE": B(0x28); break;
+                case "DATETIME2": B(0x2A); B(m.Groups[2].Success ? n : 7); break;
+                case "VARCHAR": case "CHAR": B(type == "CHAR" ? 0xAF : 0xA7); U16(max ? 0xFFFF : n); Raw(Collation); break;
+                case "NVARCHAR": case "NCHAR": B(type == "NCHAR" ? 0xEF : 0xE7); U16(max ? 0xFFFF : 2 * n); Raw(Collation); break;
+                case "VARBINARY": case "BINARY": B(type == "BINARY" && !max ? 0xAD : 0xA5); U16(max ? 0xFFFF : n); break;
+                case "TEXT": case "NTEXT": case "IMAGE":
+                    B(type == "TEXT" ? 0x23 : type == "NTEXT" ? 0x63 : 0x22); I32(type == "NTEXT" ? 0x7FFFFFFE : 0x7FFFFFFF);
+                    if (type != "IMAGE") Raw(Collation);
+                    B(1); UsVarChar(c.BaseTable ?? ""); // the table's name, in one part
+                    break;
+                default: return false;
+            }
+            return true;
         }
 
         public void Row(IList<Column> columns, object[] values)
