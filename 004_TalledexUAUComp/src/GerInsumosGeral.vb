@@ -156,7 +156,7 @@ Public Class GerInsumosGeral
 
     Public Function ConsultarCodigosExistentes(codigos As IEnumerable(Of String)) As HashSet(Of String)
         Return MetodosGerais.PreCarregarCodigos(codigos,
-            Function(chaves As String) ConsultarInsumosGeralPorChaves(chaves, False).GetDataTable(""),
+            Function(chaves As String) ConsultarInsumosGeralPorChaves("'" & chaves & "'", True).GetDataTable(""),
             "Cod_ins"
         )
     End Function
