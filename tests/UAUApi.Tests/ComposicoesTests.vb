@@ -81,4 +81,49 @@ Public Class ComposicoesTests
         Dim linhas = Newtonsoft.Json.Linq.JArray.Parse(api.Postar("Composicoes/ConsultarInsumosDaComposicao", "{""codigo"":""C16004""}")).Skip(1)
         Assert.Equal({"I16001 2", "I16002 0.5"}, linhas.Select(Function(l) $"{l("Ins_cins")} {CDbl(l("Coef_cins")).ToString(Globalization.CultureInfo.InvariantCulture)}").OrderBy(Function(t) t))
     End Sub
+
+    ''' <summary>Stores compositions with every column the routes' answer model reads.</summary>
+    Private Sub InserirComposicoes(ParamArray composicoes As String())
+        api.Executar("INSERT INTO Composicoes (Cod_comp, Descr_comp, Unid_comp, Prod_comp, Custo_comp, Status_comp, CivilPes_comp, DataCad_comp, DataAlt_comp, Anexos_Comp, NumApi_comp, NumCsf_comp) VALUES " &
+                     String.Join(", ", composicoes.Select(Function(c) $"({c}, 'M2', 1, 'D', 0, 0, '2026-01-05', '2026-02-05', 0, 0, 0)")))
+    End Sub
+
+    ''' <summary>The compositions that a free filter on the query's columns picks, with the name of the user who last changed them.</summary>
+    <Fact>
+    Public Sub ComposicoesPeloFiltroLivre()
+        api.Executar("INSERT INTO Usuarios (Login_usr, Nome_usr) VALUES ('U23001', 'Ana 23001')")
+        InserirComposicoes("'C23001', 'Muro 23001'", "'C23002', 'Muro 23002'")
+        api.Executar("UPDATE Composicoes SET UsrAlt_comp = 'U23001' WHERE Cod_comp = 'C23001'")
+
+        Dim composicoes = Newtonsoft.Json.Linq.JArray.Parse(api.Postar("Composicoes/ConsultarComposicoesComFiltroLivre", "{""filtro"":""NomeUsuarioAlterou LIKE 'Ana 2300%'""}"))
+        Assert.Equal({"C23001 Ana 23001"}, composicoes.Select(Function(c) $"{c("Cod_comp")} {c("nomeUsuarioAlterou")}"))
+    End Sub
+
+    ''' <summary>A composition read by its code.</summary>
+    <Fact>
+    Public Sub ComposicaoPorChave()
+        InserirComposicoes("'C23011', 'Laje 23011'", "'C23012', 'Laje 23012'")
+
+        Dim composicoes = Newtonsoft.Json.Linq.JArray.Parse(api.Postar("Composicoes/ConsultarComposicoesPorChave", "{""codigo"":""C23012""}")).Skip(1)
+        Assert.Equal({"C23012 Laje 23012"}, composicoes.Select(Function(c) $"{c("Cod_comp")} {c("Descr_comp")}"))
+    End Sub
+
+    ''' <summary>The compositions whose description holds the word sent between others.</summary>
+    <Fact>
+    Public Sub ComposicoesPorPalavraDaDescricao()
+        InserirComposicoes("'C23021', 'Muro de arrimo 23021'", "'C23022', 'Muro de divisa 23022'", "'C23023', 'Arrimo 23023'")
+
+        Dim composicoes = Newtonsoft.Json.Linq.JArray.Parse(api.Postar("Composicoes/ConsultarComposicoesPorDescricao", "{""descricao"":""arrimo""}")).Skip(1)
+        Assert.Equal({"C23021"}, composicoes.Select(Function(c) CStr(c("Cod_comp"))))
+    End Sub
+
+    ''' <summary>Every composition stored comes back.</summary>
+    <Fact>
+    Public Sub TodasAsComposicoes()
+        InserirComposicoes("'C23031', 'Forro 23031'", "'C23032', 'Rodape 23032'")
+
+        Dim composicoes = Newtonsoft.Json.Linq.JArray.Parse(api.Postar("Composicoes/ConsultarTodasComposicoes", ""))(0)("Composicoes").Skip(1)
+        Assert.Equal(CInt(api.Executar("SELECT COUNT(*) FROM Composicoes")), composicoes.Count)
+        Assert.Subset(composicoes.Select(Function(c) CStr(c("Cod_comp"))).ToHashSet(), New HashSet(Of String) From {"C23031", "C23032"})
+    End Sub
 End Class

@@ -28,4 +28,34 @@ Public Class InsumosGeralTests
 
         Assert.Equal({"I1205 W1206", "I1206 W1207"}, insumos.Select(Function(i) CStr(i("Cod_ins")) & " " & CStr(i("Unid_ins"))).OrderBy(Function(i) i))
     End Sub
+
+    ''' <summary>The active, confirmed supplies whose description is like the one sent, each with its default unit's description; an inactive one is left out.</summary>
+    <Fact>
+    Public Sub InsumosAtivosEConfirmadosComAUnidadePadrao()
+        api.Executar("INSERT INTO Unidade (Cod_Un, Descricao_Un) VALUES ('U2301', 'Saco 23010')")
+        api.Executar("INSERT INTO InsumosGeral (Cod_ins, Descr_ins, AtInat_ins, Conf_ins) VALUES ('I23010', 'Cimento 23010', 0, 1), ('I23011', 'Cimento 23011', 1, 1), ('I23012', 'Cal 23012', 0, 1)")
+        api.Executar("INSERT INTO UnidInsumoGeral (CodIns_UnIns, CodUn_UnIns, Padrao_UnIns) VALUES ('I23010', 'U2301', 1), ('I23011', 'U2301', 1), ('I23012', 'U2301', 1)")
+
+        Dim insumos = JArray.Parse(api.Postar("InsumosGeral/ConsultarInsumosGeral", "{""descricao_insumo"":""Cimento 2301%"",""item_manutencao"":2,""patrimonio"":2}"))(0)("InsumosGeral").Skip(1)
+        Assert.Equal({"I23010 Saco 23010"}, insumos.Select(Function(i) CStr(i("Cod_ins")) & " " & CStr(i("Descricao_Un"))))
+    End Sub
+
+    ''' <summary>
+    ''' Supplies updated in a batch get the description and price sent and the day of the change: the changed rows go through a
+    ''' bulk load into a global temporary table, which then updates the supplies.
+    ''' </summary>
+    <Fact>
+    Public Sub InsumosAtualizadosEmLote()
+        api.Permitir("OBINSGER")
+        api.Executar("INSERT INTO ConfigGerais (Item_cfg, Configuracao_cfg, Valor_cfg) SELECT 'ConfGeral', 'WPreUnitCasasDec', '4' WHERE NOT EXISTS (SELECT 1 FROM ConfigGerais WHERE Item_cfg = 'ConfGeral' AND Configuracao_cfg = 'WPreUnitCasasDec')")
+        api.Executar("INSERT INTO InsumosGeral (Cod_ins, Descr_ins, Unid_ins, Preco_ins) VALUES ('I23020', 'Tinta 23020', 'GL', 10), ('I23021', 'Verniz 23021', 'GL', 20)")
+
+        api.Postar("InsumosGeral/AtualizarInsumosGeral", "{""listaInsumosAtualizar"":[{""codigo"":""I23020"",""descricao"":""Tinta acrilica 23020"",""preco"":""12.5""}," &
+                   "{""codigo"":""I23021"",""descricao"":""Verniz 23021"",""preco"":""21.75""}]}")
+
+        Dim valores = Function(coluna As String) From codigo In {"I23020", "I23021"} Select api.Executar($"SELECT {coluna} FROM InsumosGeral WHERE Cod_ins = '{codigo}'")
+        Assert.Equal({"Tinta acrilica 23020", "Verniz 23021"}, valores("Descr_ins").Select(Function(v) CStr(v)))
+        Assert.Equal({12.5, 21.75}, valores("CAST(Preco_ins AS FLOAT)").Select(Function(v) CDbl(v)))
+        Assert.Equal({Date.Today, Date.Today}, valores("DataAlt_ins").Select(Function(v) CDate(v)))
+    End Sub
 End Class
