@@ -95,4 +95,63 @@ Public Class SegurancaTests
         Dim contratos = CType(JArray.Parse(api.Postar("Seguranca/ConsultarObrasEmpresasContratosPorUsuario", "{""login_usuario"":""U15080""}"))(0), JObject)("Obras").Skip(1)
         Assert.Equal({"W1508 15080 Forn 15080", "W1508 15082 Forn 15081"}, contratos.Select(Function(c) $"{c("Cod_obr")} {c("Cod_cont")} {c("Nome_pes")}").OrderBy(Function(c) c))
     End Sub
+
+    ''' <summary>Runs acao with a first password rule (200: the key is a tinyint) of these days to expire, inactivation and login method.</summary>
+    Private Sub ComRegraDeSenha(diasExpiracao As Integer, inativar As Integer, metodoLogin As Integer, acao As Action)
+        api.Executar("INSERT INTO RegrasSenhaUAU (Num_RgrShUau, TamanhoMinimo_RgrShUau, SenhaForte_RgrShUau, QtdeHistorico_RgrShUau, DiasExpiracao_RgrShUau, InativarUsuario_RgrShUau, MetodoLogin_RgrShUau) " &
+            $"VALUES (200, 3, 0, 0, {diasExpiracao}, {inativar}, {metodoLogin})")
+        Try
+            acao()
+        Finally
+            api.Executar("DELETE FROM RegrasSenhaUAU WHERE Num_RgrShUau = 200")
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' With the rule to inactivate, each wrong password is counted and answered with the tries left; the third makes the user
+    ''' inactive, zeroes the count and leaves ROOT an internal mail.
+    ''' </summary>
+    <Fact>
+    Public Sub TerceiraSenhaErradaInativaOUsuario()
+        api.Executar("INSERT INTO Usuarios (Login_usr, Nome_usr, Status_usr) VALUES ('U20000', 'Usuario 20000', 0)")
+        Dim errar = Function() api.Cliente.PostAsync("api/v1/Seguranca/InativarUsuarioPorSenhaErrada", New StringContent("{""usuario"":""U20000""}", Encoding.UTF8, "application/json")).Result.Content.ReadAsStringAsync().Result
+
+        ComRegraDeSenha(0, 1, 0, Sub()
+                                     Assert.Contains("Você tem mais 2 tentativas", errar())
+                                     Assert.Contains("Você tem mais 1 tentativas", errar())
+                                     Assert.Contains("Seu usuário foi inativado.", errar())
+                                 End Sub)
+        Assert.Equal(1, CInt(api.Executar("SELECT Status_usr FROM Usuarios WHERE Login_usr = 'U20000'")))
+        Assert.Equal("0", api.Executar("SELECT Valor_cfg FROM ConfigUsuarios WHERE Usuario_cfg = 'U20000' AND Configuracao_cfg = 'WTentativasLogon'"))
+        Assert.Equal(1, CInt(api.Executar("SELECT COUNT(*) FROM Mail WHERE To_mail = 'ROOT' AND From_mail = 'U20000' AND Ass_mail = 'Inativação do Usuário U20000'")))
+    End Sub
+
+    ''' <summary>
+    ''' With no rule the default one is answered (login by the user, minimum of 3); with one of 30 days, a password changed 27 days
+    ''' ago has 3 days left and one of 40 days ago has expired; the login method is the rule's.
+    ''' </summary>
+    <Fact>
+    Public Sub SenhaExpiraPelosDiasDaRegra()
+        Assert.Equal("""0""", api.Postar("Seguranca/ConsultarMetodoLogin", "{}"))
+        Assert.Equal(3, CInt(CType(JArray.Parse(api.Postar("Seguranca/ConsultarPrimeiraRegrasSenhaUau", "{}"))(0), JObject).Properties().First().Value.Skip(1).Single()("TamanhoMinimo_RgrShUau")))
+        api.Executar("INSERT INTO ConfigUsuarios (Usuario_cfg, Configuracao_cfg, Valor_cfg) VALUES " &
+            $"('U20001', 'WDataUltAltSenha', '{Date.Today.AddDays(-27):yyyy-MM-dd}'), ('U20002', 'WDataUltAltSenha', '{Date.Today.AddDays(-40):yyyy-MM-dd}')")
+        Dim perguntar = Function(rota As String, usuario As String) api.Postar("Seguranca/" & rota, "{""usuario"":""" & usuario & """}")
+
+        ComRegraDeSenha(30, 0, 1, Sub()
+                                      Assert.Equal({"false 3", "true 0"}, {"U20001", "U20002"}.Select(Function(u) $"{perguntar("SenhaUsuarioExpirada", u)} {perguntar("DiasRestantesExpiraSenhaUsr", u)}"))
+                                      Assert.Equal("""1""", api.Postar("Seguranca/ConsultarMetodoLogin", "{}"))
+                                  End Sub)
+    End Sub
+
+    ''' <summary>The works of the API's login, as code-company pairs separated by commas; a stopped one is left out.</summary>
+    <Fact>
+    Public Sub ObrasDoLoginDaApiEmPares()
+        api.Executar("INSERT INTO Obras (Empresa_obr, Cod_obr, Descr_obr, Status_obr) VALUES (20003, 'W2003', 'Torre', 0), (20003, 'W2004', 'Parada', 1)")
+        api.Executar("INSERT INTO ObrUsr (Usr_uo, Emp_uo, Obr_uo) VALUES ('', 20003, 'W2003'), ('', 20003, 'W2004')")
+
+        Dim obras = JToken.Parse(api.Postar("Seguranca/BuscaObrasUsuario", "{}")).Value(Of String)().Split(","c)
+        Assert.Contains("W2003-20003", obras)
+        Assert.DoesNotContain("W2004-20003", obras)
+    End Sub
 End Class
