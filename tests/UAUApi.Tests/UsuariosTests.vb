@@ -207,4 +207,76 @@ Public Class UsuariosTests
         Dim invalido = recuperar("U15199")
         Assert.Equal("0 Login inválido", $"{invalido("Status")} {invalido("Mensagem")}")
     End Sub
+
+    ''' <summary>
+    ''' Recovering access by e-mail answers for the system and for the portal: a user's and a person's of their own are let
+    ''' through with the logins (and the user's password) ciphered and the person's password as stored; an e-mail of two
+    ''' users is refused as duplicated, and one of no person as not registered.
+    ''' </summary>
+    <Fact>
+    Public Sub RecuperacaoDeAcessoPeloEmail()
+        api.Executar("INSERT INTO Usuarios (Login_usr, Nome_usr, Status_usr, Email_usr) VALUES ('U20010', 'Ana 20010', 0, 'r20010@exemplo.com.br'), " &
+            "('U20011', 'Beto 20011', 0, 'd20011@exemplo.com.br'), ('U20012', 'Caio 20012', 0, 'd20011@exemplo.com.br')")
+        api.Postar("Seguranca/AlterarSenha", "{""usuario"":""U20010"",""senha"":""Casa2024""}")
+        api.Executar("INSERT INTO Pessoas (Cod_pes, Nome_pes, Email_pes, Login_pes, Senha_pes) VALUES (20010, 'Ana 20010', 'r20010@exemplo.com.br', 'portal20010', 'guardada')")
+        Dim recuperar = Function(email As String) JArray.Parse(api.Postar("Usuarios/RecuperarUsuarioSenhaPorEmail", "{""email"":""" & email & """}"))
+
+        Dim achados = recuperar("r20010@exemplo.com.br")
+        Assert.Equal({"0 1 r20010@exemplo.com.br", "1 1 r20010@exemplo.com.br"}, achados.Select(Function(r) $"{r("Operacao")} {r("Status")} {r("Email")}"))
+        Assert.DoesNotContain(CStr(achados(0)("Usuario")), {"", "U20010"})
+        Assert.DoesNotContain(CStr(achados(0)("Senha")), {"", "Casa2024"})
+        Assert.DoesNotContain(CStr(achados(1)("Usuario")), {"", "portal20010"})
+        Assert.Equal("guardada", CStr(achados(1)("Senha")))
+
+        Assert.Equal({"0 0 O email informado esta duplicado no sistema UAU, entre em contato conosco para recuperação da senha.", "1 0 O email não esta cadastrado!"},
+            recuperar("d20011@exemplo.com.br").Select(Function(r) $"{r("Operacao")} {r("Status")} {r("Mensagem")}"))
+    End Sub
+
+    ''' <summary>A user read by its login and by its directory login, and the user groups, by code.</summary>
+    <Fact>
+    Public Sub UsuarioPeloLoginEPeloLoginDoADEGrupos()
+        api.Executar("INSERT INTO Usuarios (Login_usr, Nome_usr, Status_usr, UsuarioAD_usr) VALUES ('U20020', 'Ana 20020', 0, 'ana.ad20020'), ('U20021', 'Beto 20021', 0, 'beto.ad20021')")
+        api.Executar("INSERT INTO GruposDeUsuario (Cod_cad, Descr_cad) VALUES ('G2021', 'Grupo 20021'), ('G2020', 'Grupo 20020')")
+        Dim tabela = Function(rota As String, json As String) CType(JArray.Parse(api.Postar("Usuarios/" & rota, json))(0), JObject).Properties().First().Value.Skip(1)
+
+        Assert.Equal({"Ana 20020"}, tabela("ConsultaUsuarioPeloLogin", "{""login"":""U20020""}").Select(Function(u) CStr(u("Nome_usr"))))
+        Assert.Equal({"U20021"}, tabela("ConsultarUsuarioPorLoginAD", "{""loginusuarioa_d"":""beto.ad20021""}").Select(Function(u) CStr(u("Login_usr"))))
+        Assert.Equal({"G2020 Grupo 20020", "G2021 Grupo 20021"}, tabela("ConsultarGruposDeUsuario", "{}").Select(Function(g) $"{g("Cod_cad")} {g("Descr_cad")}").Where(Function(g) g.StartsWith("G202")))
+    End Sub
+
+    ''' <summary>Users found by a piece of their login and people by a piece of their name, a page at a time, with the number of pages.</summary>
+    <Fact>
+    Public Sub UsuariosEPessoasPesquisadosEPaginados()
+        api.Executar("INSERT INTO Usuarios (Login_usr, Nome_usr, Status_usr) VALUES ('U20030', 'Ana', 0), ('U20031', 'Beto', 0), ('U20032', 'Caio', 0)")
+        api.Executar("INSERT INTO Pessoas (Cod_pes, Nome_pes) VALUES (20030, 'Pes2003 A'), (20031, 'Pes2003 B'), (20032, 'Pes2003 C')")
+        Dim pagina = Function(rota As String, texto As String, numero As Integer) JObject.Parse(api.Postar("Usuarios/" & rota, "{""searchText"":""" & texto & """,""Page"":" & numero & ",""pageSize"":2}"))
+
+        Dim usuarios = pagina("ListarUsuarios", "U2003", 2)
+        Assert.Equal({"U20032 Caio"}, usuarios("Lista").Select(Function(u) $"{u("Codigo")} {u("Descricao")}"))
+        Assert.Equal(2, CInt(usuarios("TotalPage")))
+        Dim pessoas = pagina("ListarPessoas", "Pes2003", 1)
+        Assert.Equal({"20030 Pes2003 A", "20031 Pes2003 B"}, pessoas("Lista").Select(Function(p) $"{p("Codigo")} {p("Descricao")}"))
+        Assert.Equal(2, CInt(pessoas("TotalPage")))
+    End Sub
+
+    ''' <summary>
+    ''' A user's companies and works a page at a time, of a state or of all: a stopped work (1) is left out, one of status 3 is
+    ''' listed.
+    ''' </summary>
+    <Fact>
+    Public Sub EmpresasEObrasDoUsuarioPaginadas()
+        api.Executar("INSERT INTO Empresas (Codigo_emp, Desc_emp) VALUES (20040, 'Emp 20040')")
+        api.Executar("INSERT INTO Obras (Empresa_obr, Cod_obr, Descr_obr, Status_obr, Uf_obr) VALUES (20040, 'W2040', 'Torre', 0, 'GO'), (20040, 'W2041', 'Casa', 3, 'GO'), " &
+            "(20040, 'W2042', 'Parada', 1, 'GO'), (20040, 'W2043', 'Galpao', 0, 'SP')")
+        api.Executar("INSERT INTO ObrUsr (Usr_uo, Emp_uo, Obr_uo) VALUES ('U20040', 20040, 'W2040'), ('U20040', 20040, 'W2041'), ('U20040', 20040, 'W2042'), ('U20040', 20040, 'W2043')")
+        Dim pagina = Function(uf As String, numero As Integer) JObject.Parse(api.Postar("Usuarios/ListarEmpresasObrasPorUsuario",
+            "{""Usuario"":""U20040"",""Empresa"":"""",""Obra"":"""",""Uf"":""" & uf & """,""Page"":" & numero & ",""PageSize"":2}"))
+
+        Dim goias = pagina("GO", 1)
+        Assert.Equal({"20040 Emp 20040 W2040 Torre GO", "20040 Emp 20040 W2041 Casa GO"}, goias("Lista").Select(Function(o) $"{o("codigoEmpresa")} {o("descricaoEmpresa")} {o("codigoObra")} {o("descricaoObra")} {o("UF")}"))
+        Assert.Equal(1, CInt(goias("TotalPage")))
+        Dim segunda = pagina("", 2)
+        Assert.Equal({"W2043"}, segunda("Lista").Select(Function(o) CStr(o("codigoObra"))))
+        Assert.Equal(2, CInt(segunda("TotalPage")))
+    End Sub
 End Class
