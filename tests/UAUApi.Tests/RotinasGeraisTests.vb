@@ -33,4 +33,27 @@ Public Class RotinasGeraisTests
         Dim linhas = JArray.Parse(api.Postar("RotinasGerais/ExecutarConsultaGeral", $"{{""Id"":{numero},""Personalizado"":1,""Parameters"":[""codigo"",""61""]}}"))
         Assert.Equal("Gil", linhas.Single().Value(Of String)("Nome_pes"))
     End Sub
+
+    Private Function Tabela(rota As String, json As String) As IEnumerable(Of JToken)
+        Return CType(JArray.Parse(api.Postar("RotinasGerais/" & rota, json))(0), JObject).Properties().First().Value.Skip(1)
+    End Function
+
+    ''' <summary>
+    ''' A company's sale CAP settings, each with the CAPs of its items (wcapvenda0 the principal, wcapvenda2 the correction);
+    ''' a company that does not exist is refused.
+    ''' </summary>
+    <Fact>
+    Public Sub CapsDeVendaDaEmpresaPorConfiguracao()
+        api.Executar("INSERT INTO Empresas (Codigo_emp, Desc_emp) VALUES (20060, 'Emp 20060')")
+        api.Executar("INSERT INTO CAP (Codigo_cger, Desc_cger) VALUES ('CAP20060', 'Principal'), ('CAP20061', 'Correcao')")
+        api.Executar("INSERT INTO ConfigCapVendaEmpresa (Empresa_ccve, Num_ccve, Descr_ccve, Padrao_ccve, TipoPar_ccve) VALUES (20060, 1, 'Padrao 20060', 1, 'P')")
+        api.Executar("INSERT INTO CapVendaEmpresa (Empresa_cve, NumCcve_cve, Configuracao_cve, CAP_cve) VALUES (20060, 1, 'wcapvenda0', 'CAP20060'), (20060, 1, 'wcapvenda2', 'CAP20061')")
+
+        Dim configuracoes = JArray.Parse(api.Postar("RotinasGerais/BuscaCAPVendaEmpresa", "{""CodigoEmpresa"":20060}"))
+        Assert.Equal({"20060 1 Padrao 20060 True P CAP20060 CAP20061 "}, configuracoes.Select(Function(c) $"{c("codigoEmpresa")} {c("codigoConfig")} {c("descricaoConfigCAP")} {c("padrao")} {c("tipoParcelaPadrao")} " &
+            $"{c("CAPS")("principal")} {c("CAPS")("correcao")} {c("CAPS")("desconto")}"))
+
+        Dim inexistente = api.Cliente.PostAsync("api/v1/RotinasGerais/BuscaCAPVendaEmpresa", New StringContent("{""CodigoEmpresa"":20069}", Text.Encoding.UTF8, "application/json")).Result
+        Assert.Contains("A empresa inserida não existe.", inexistente.Content.ReadAsStringAsync().Result)
+    End Sub
 End Class

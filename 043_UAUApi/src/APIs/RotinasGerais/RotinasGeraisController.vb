@@ -287,7 +287,7 @@ Namespace APIs.RotinasGerais
                         configCap.descricaoConfigCAP = configCAPS.DefaultView.Fields("Descr_ccve").Value
                     End If
                     If Not IsDBNull(configCAPS.DefaultView.Fields("Padrao_ccve").Value) Then
-                        configCap.padrao = IIf(configCAPS.DefaultView.Fields("Padrao_ccve").Value = 1, True, False)
+                        configCap.padrao = IIf(CBool(configCAPS.DefaultView.Fields("Padrao_ccve").Value), True, False)
                     End If
                     If Not IsDBNull(configCAPS.DefaultView.Fields("TipoPar_ccve").Value) Then
                         configCap.tipoParcelaPadrao = configCAPS.DefaultView.Fields("TipoPar_ccve").Value
