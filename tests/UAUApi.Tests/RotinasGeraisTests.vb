@@ -56,4 +56,58 @@ Public Class RotinasGeraisTests
         Dim inexistente = api.Cliente.PostAsync("api/v1/RotinasGerais/BuscaCAPVendaEmpresa", New StringContent("{""CodigoEmpresa"":20069}", Text.Encoding.UTF8, "application/json")).Result
         Assert.Contains("A empresa inserida não existe.", inexistente.Content.ReadAsStringAsync().Result)
     End Sub
+
+    ''' <summary>
+    ''' The product categories, purchase purposes, adjustment indexes, due-date types and advertising means answer only the active
+    ''' ones (a due-date type of frequency 4 is left out too).
+    ''' </summary>
+    <Fact>
+    Public Sub DadosBasicosSoOsAtivos()
+        api.Executar("INSERT INTO CategoriasDeProduto (Codigo_cger, Desc_cger, AtInat_cger) VALUES ('C2070', 'Ativa', 0), ('C2071', 'Inativa', 1)")
+        api.Executar("INSERT INTO Finalidade (Num_fin, Descr_fin, AtInat_fin) VALUES (20700, 'Ativa', 0), (20701, 'Inativa', 1)")
+        api.Executar("INSERT INTO Indices (Cod_idx, Descr_idx, Tipo_idx, AtInat_idx) VALUES ('I2070', 'Ativo', 1, 0), ('I2071', 'Inativo', 1, 1)")
+        api.Executar("INSERT INTO TipoVenc (Cod_tv, Descr_tv, Freq_tv, AtInat_tv) VALUES ('T2070', 'Ativo', 1, 0), ('T2071', 'Inativo', 1, 1), ('T2072', 'Frequencia 4', 4, 0)")
+        api.Executar("INSERT INTO Divulgacao (Cod_dvg, Descr_dvg, AtInat_dvg) VALUES (20700, 'Ativo', 0), (20701, 'Inativo', 1)")
+        Dim meus = {"C2070", "C2071", "20700", "20701", "I2070", "I2071", "T2070", "T2071", "T2072"}
+        Dim codigos = Function(rota As String) JArray.Parse(api.Postar("RotinasGerais/" & rota, "{}")).Select(Function(l) CStr(l("Codigo"))).Where(Function(c) meus.Contains(c))
+
+        Assert.Equal({"C2070"}, codigos("BuscarCategoriasDeProduto"))
+        Assert.Equal({"20700"}, codigos("BuscarFinalidadesDeCompra"))
+        Assert.Equal({"I2070"}, codigos("BuscarIndicesDeReajuste"))
+        Assert.Equal({"T2070"}, codigos("BuscarTiposDeVencimento"))
+        Assert.Equal({"20700"}, codigos("BuscarVeiculosDeDivulgacao"))
+    End Sub
+
+    ''' <summary>A company's general fields, and the fields of one of its products in their order.</summary>
+    <Fact>
+    Public Sub CamposGeraisEDoProdutoDaEmpresa()
+        api.Executar("INSERT INTO CampoGeral (Empresa_cpg, Campo_cpg, Desc_cpg) VALUES (20080, 'Cor', 'Cor 20080'), (20081, 'Piso', 'Piso 20081')")
+        api.Executar("INSERT INTO CampoPer (Empresa_cper, NumProd_cper, Campo_cper, Desc_cper, Ordem_cper) VALUES (20080, 20080, 'Vaga', 'Vaga', 2), (20080, 20080, 'Andar', 'Andar', 1), (20080, 20081, 'Bloco', 'Bloco', 1)")
+
+        Assert.Equal({"Cor Cor 20080"}, Tabela("BuscaCamposGerais", "{""cod_empresa"":""20080""}").Select(Function(c) $"{c("Campo")} {c("Descricao")}"))
+        Assert.Equal({"Andar", "Vaga"}, Tabela("BuscaCamposPerson", "{""empresa"":""20080"",""produto"":""20080""}").Select(Function(c) CStr(c("Campo"))))
+    End Sub
+
+    ''' <summary>The API login's companies, by name, and its works of a company that hold units of a product.</summary>
+    <Fact>
+    Public Sub EmpresasEObrasComUnidadesDoLoginDaApi()
+        api.Executar("INSERT INTO Empresas (Codigo_emp, Desc_emp) VALUES (20090, 'Zeta 20090'), (20091, 'Alfa 20091')")
+        api.Executar("INSERT INTO Obras (Empresa_obr, Cod_obr, Descr_obr) VALUES (20090, 'W2090', 'Torre 20090'), (20090, 'W2091', 'Casa 20090')")
+        api.Executar("INSERT INTO ObrUsr (Usr_uo, Emp_uo, Obr_uo) VALUES ('', 20090, 'W2090'), ('', 20090, 'W2091'), ('', 20091, 'W2092')")
+        api.Executar("INSERT INTO UnidadePer (Empresa_unid, Obra_unid, Prod_unid, NumPer_unid) VALUES (20090, 'W2090', 20090, 1), (20090, 'W2090', 20090, 2), (20090, 'W2091', 20091, 1)")
+
+        Assert.Equal({"20091 Alfa 20091", "20090 Zeta 20090"}, Tabela("BuscaEmpresa", "{}").Select(Function(e) $"{e("Codigo")} {e("Descricao")}").Where(Function(e) e.StartsWith("2009")))
+        Assert.Equal({"W2090 Torre 20090"}, Tabela("BuscaObra", "{""empresa"":""20090"",""produto"":""20090""}").Select(Function(o) $"{o("Obra")} {o("Descr_obr")}"))
+    End Sub
+
+    ''' <summary>A saved general query's parameters, with their type told by name.</summary>
+    <Fact>
+    Public Sub ParametrosDaConsultaGeralGravada()
+        api.Permitir("GECONSGER")
+        Dim numero = api.Postar("RotinasGerais/InserirConsultaGeral", "{""ClausulaSql"":""SELECT Cod_pes FROM Pessoas WHERE Cod_pes = <codigo>"",""Descricao"":""Pessoa 20100""," &
+            """CodigoPasta"":""01"",""Status"":0,""Parametros"":[{""Parametro"":""codigo"",""Descricao"":""Código 20100"",""Tipo"":3,""Origem"":0,""Restrito"":0,""MultiSelecao"":0,""Valor"":""1""}]}")
+
+        Dim parametros = JArray.Parse(api.Postar("RotinasGerais/ConsultarParamConsultaGeral", $"{{""Id"":{numero},""Personalizado"":1}}"))
+        Assert.Equal({"codigo Código 20100 3 - Numerico"}, parametros.Select(Function(p) $"{p("Parametro")} {p("Descricao")} {p("Tipo")}"))
+    End Sub
 End Class
