@@ -69,4 +69,19 @@ Public Class ConfigGeraisTests
         Assert.Equal("""3""", api.Postar("ConfigGerais/RetornarConfiguracaoEmpresa", "{""empresa"":10007,""configuracao"":""WCarencia""}"))
         Assert.Equal("""9.10000""", api.Postar("ConfigGerais/RetornarVersaoBD", ""))
     End Sub
+
+    ''' <summary>The decimal places of quantities and unit prices are the general settings'; the service's version is that of its assembly.</summary>
+    <Fact>
+    Public Sub CasasDecimaisDasConfiguracoesEVersaoDoServico()
+        api.Executar("INSERT INTO ConfigGerais (Item_cfg, Configuracao_cfg, Valor_cfg) VALUES ('ConfGeral', 'WQtdeCasasDec', '3'), ('ConfGeral', 'WPreUnitCasasDec', '4')")
+        Try
+            Dim casas = JObject.Parse(api.Postar("ConfigGerais/ObterConfiguracaoDeCasasDecimais", "{}"))
+            Assert.Equal("3 4", $"{casas("Qtde")} {casas("Preco")}")
+        Finally
+            api.Executar("DELETE FROM ConfigGerais WHERE Item_cfg = 'ConfGeral' AND Configuracao_cfg IN ('WQtdeCasasDec', 'WPreUnitCasasDec')")
+        End Try
+
+        Dim versao = Reflection.AssemblyName.GetAssemblyName(IO.Path.Combine(api.Site, "bin", "UAUApi.dll")).Version.ToString()
+        Assert.Equal($"""{versao}""", api.Postar("ConfigGerais/RetornarVersaoWS", "{}"))
+    End Sub
 End Class
