@@ -66,4 +66,25 @@ Public Class AutenticadorTests
         Assert.Equal("[]", entrar("U15040", "Casa2025"))
         Assert.Equal("[]", entrar("cliente15040", "Casa2024"))
     End Sub
+
+    ''' <summary>
+    ''' The corporate sign-in refuses a wrong password, and a right one whose directory login is not tied to the user asked
+    ''' for; Titanium's answers no user to a wrong password of a user or of a person's portal login.
+    ''' </summary>
+    <Fact>
+    Public Sub EntradasCorporativaETitaniumRecusamSenhaErradaOuUsuarioNaoVinculado()
+        api.Executar("INSERT INTO Usuarios (Login_usr, Nome_usr, Status_usr, UsuarioAD_usr) VALUES ('U20120', 'Ana 20120', 0, 'U20120'), ('U20121', 'Beto 20121', 0, 'beto.ad20121')")
+        api.Postar("Seguranca/AlterarSenha", "{""usuario"":""U20120"",""senha"":""Casa2024""}")
+        api.Executar("INSERT INTO Pessoas (Cod_pes, Nome_pes, Login_pes, Senha_pes) VALUES (20120, 'Ana 20120', 'cliente20120', 'outra')")
+        Dim corporativo = Function(senha As String, loginUau As String) api.Cliente.PostAsync("api/v1/Autenticador/AutenticarUsuarioCorporativo", New StringContent(
+            "{""login_ad"":""U20120"",""senha"":""" & senha & """,""login_uau"":""" & loginUau & """}", Text.Encoding.UTF8, "application/json")).Result
+
+        For Each resposta In {corporativo("Casa2025", "U20120"), corporativo("Casa2024", "U20121")}
+            Assert.Equal(HttpStatusCode.BadRequest, resposta.StatusCode)
+            Assert.Contains("Login do usuário ou a senha estão incorretos.", resposta.Content.ReadAsStringAsync().Result)
+        Next
+        For Each login In {"U20120", "cliente20120"}
+            Assert.Equal("[]", api.Postar("Autenticador/AutentificarUsuarioTitanium", "{""usuario"":""" & login & """,""senha"":""Casa2025""}"))
+        Next
+    End Sub
 End Class
