@@ -154,4 +154,19 @@ Public Class SegurancaTests
         Assert.Contains("W2003-20003", obras)
         Assert.DoesNotContain("W2004-20003", obras)
     End Sub
+
+    ''' <summary>
+    ''' A program the API's login has no right in takes the rights of its module (the program whose sequence is the part of
+    ''' the program's before the dot).
+    ''' </summary>
+    <Fact>
+    Public Sub ProgramaSemDireitoSegueOModulo()
+        api.Executar("INSERT INTO Programas (Cod_prg, Tit_prg, AtInat_prg, Seq_prg) VALUES ('M20130', 'Modulo 20130', 0, '20130'), ('P20130', 'Programa 20130', 0, '20130.1')")
+        api.Permitir("M20130")
+        api.Executar("UPDATE UsrProg SET Atrib_up = 8 WHERE User_up = '' AND Prog_up = 'M20130'")
+        Dim tem = Function(programa As String, direito As Integer) CBool(api.Postar("Seguranca/ChecarPermissao", "{""programa"":""" & programa & """,""permissao_solicitada"":" & direito & "}"))
+
+        Assert.True(tem("P20130", 8))
+        Assert.False(tem("P20130", 2))
+    End Sub
 End Class
