@@ -31,4 +31,15 @@ Public Class AtualizacaoAutomaticaTests
     Public Sub ServicosDoSiteForaDeAlcanceNaoDisponiveis()
         Assert.Equal("false", api.Postar("AtualizacaoAutomatica/VerificaDisponibilidadeServicosSites", "{}"))
     End Sub
+
+    ''' <summary>With the support site out of reach, tying a user to a site login fails and leaves the user as it was.</summary>
+    <Fact>
+    Public Sub VinculoComOSiteForaDeAlcanceNaoEGravado()
+        api.Executar("INSERT INTO Usuarios (Login_usr, Nome_usr, Status_usr, Email_usr) VALUES ('U20111', 'Beto 20111', 0, 'beto20111@exemplo.com.br')")
+
+        Dim resposta = api.Cliente.PostAsync("api/v1/AtualizacaoAutomatica/GravarDadosDoUsuarioSiteUau", New StringContent("{""email_usuario"":""novo20111@exemplo.com.br""," &
+            """login_site"":""site20111"",""senha_site"":""Casa2024"",""login"":""U20111"",""num_empresa"":1,""novo_usuario"":true}", Text.Encoding.UTF8, "application/json")).Result
+        Assert.Equal(Net.HttpStatusCode.InternalServerError, resposta.StatusCode)
+        Assert.Equal("beto20111@exemplo.com.br", api.Executar("SELECT Email_usr FROM Usuarios WHERE Login_usr = 'U20111' AND LoginSiteuau_usr IS NULL"))
+    End Sub
 End Class
