@@ -24,4 +24,39 @@ Public Class ChavePixTests
         Dim chaves = JArray.Parse(api.Cliente.GetStringAsync("api/v1/ChavePix/Pessoas/Consultar/70000000702").Result)
         Assert.Equal({"pix7000@exemplo.com 2 1"}, chaves.Select(Function(c) $"{c("chavePix")} {c("tipoChavePix")} {c("chavePixPadrao")}"))
     End Sub
+
+    ''' <summary>
+    ''' A key made default on update takes the default from the person's other key and is stored with 0 in the active
+    ''' column; a key the person does not hold is refused.
+    ''' </summary>
+    <Fact>
+    Public Sub ChaveAtualizadaComoPadraoTiraOPadraoDaOutra()
+        api.Permitir("FIPIXPGTO")
+        api.Executar("INSERT INTO Pessoas (Cod_pes, Nome_pes, Cpf_pes) VALUES (21000, 'Pix 21000', '21000000001')")
+        api.Executar("INSERT INTO PessoaChavePix (CodPes_pespix, TipoChave_pespix, Chave_pespix, AtInat_pespix, Padrao_pespix) VALUES (21000, 2, 'a21000@exemplo.com', 1, 1), (21000, 2, 'b21000@exemplo.com', 1, 0)")
+        Dim atualizar = Function(chave As String) Enviar("Atualizar", "{""cpfCnpj"":""21000000001"",""chavePix"":""" & chave & """,""tipoChavePix"":2,""chavePixPadrao"":1,""ativoInativo"":1}")
+
+        Assert.Equal(HttpStatusCode.Created, atualizar("b21000@exemplo.com").StatusCode)
+        Dim colunas = "Chave_pespix + ' ' + CAST(Padrao_pespix AS varchar) + CAST(AtInat_pespix AS varchar)"
+        Assert.Equal("a21000@exemplo.com 01 b21000@exemplo.com 10", api.Executar($"SELECT MIN({colunas}) + ' ' + MAX({colunas}) FROM PessoaChavePix WHERE CodPes_pespix = 21000"))
+        Assert.Equal(HttpStatusCode.BadRequest, atualizar("c21000@exemplo.com").StatusCode)
+    End Sub
+
+    ''' <summary>A person's key is deleted; one already used in a payment file is refused and stays.</summary>
+    <Fact>
+    Public Sub ChaveExcluidaSaiEUsadaEmPagamentoFica()
+        api.Permitir("FIPIXPGTO")
+        api.Executar("INSERT INTO Pessoas (Cod_pes, Nome_pes, Cpf_pes) VALUES (21001, 'Pix 21001', '21001000001')")
+        api.Executar("INSERT INTO PessoaChavePix (CodPes_pespix, TipoChave_pespix, Chave_pespix, AtInat_pespix, Padrao_pespix) VALUES (21001, 2, 'a21001@exemplo.com', 1, 0), (21001, 2, 'b21001@exemplo.com', 1, 0)")
+        api.Executar("INSERT INTO ProcessoArquivoPgtoGerado (Empresa_papg, NumProc_papg, Num_pespix) SELECT 21001, 21001, Num_pespix FROM PessoaChavePix WHERE Chave_pespix = 'b21001@exemplo.com'")
+        Dim excluir = Function(chave As String) Enviar("Deletar", "{""cpfCnpj"":""21001000001"",""chavePix"":""" & chave & """,""tipoChavePix"":2}")
+
+        Assert.Equal(HttpStatusCode.OK, excluir("a21001@exemplo.com").StatusCode)
+        Assert.Equal(HttpStatusCode.BadRequest, excluir("b21001@exemplo.com").StatusCode)
+        Assert.Equal("b21001@exemplo.com 1", api.Executar("SELECT MIN(Chave_pespix) + ' ' + CAST(COUNT(*) AS varchar) FROM PessoaChavePix WHERE CodPes_pespix = 21001"))
+    End Sub
+
+    Private Function Enviar(rota As String, json As String) As HttpResponseMessage
+        Return api.Cliente.PostAsync("api/v1/ChavePix/Pessoas/" & rota, New StringContent(json, Text.Encoding.UTF8, "application/json")).Result
+    End Function
 End Class
