@@ -105,6 +105,8 @@ namespace UAUADODB
             var sp = new SqlParameter { ParameterName = name };
             object v = p.Value;
             if (v == null || v is Missing) v = DBNull.Value;
+            // COM hands ADO a date as an OLE date, where a time of day with no date (day one of year one) falls on 1899-12-30.
+            if (v is DateTime && ((DateTime)v).Ticks < TimeSpan.TicksPerDay) v = DateTime.FromOADate(((DateTime)v).ToOADate());
             if (p.Type != DataTypeEnum.adEmpty && p.Type != DataTypeEnum.adVariant) sp.SqlDbType = TypeMap.ToSql(p.Type);
             if (p.Size > 0 && (sp.SqlDbType == SqlDbType.VarChar || sp.SqlDbType == SqlDbType.NVarChar || sp.SqlDbType == SqlDbType.Char || sp.SqlDbType == SqlDbType.NChar || sp.SqlDbType == SqlDbType.VarBinary || sp.SqlDbType == SqlDbType.Binary)) sp.Size = p.Size;
             if (sp.SqlDbType == SqlDbType.Decimal)
