@@ -17,4 +17,23 @@ Public Class BoletoOfflineTests
 
         Assert.Equal("null", api.Postar("BoletoOffline/ObtemCargaDeBoletos", "{""data_referencia"":""2095-01-01""}"))
     End Sub
+
+    ''' <summary>
+    ''' Slips reprinted in the offline base come back with their value, due date and digitable line, written on the slip
+    ''' and on its confirmed copy of the same generation date; the import is logged with the base's name.
+    ''' </summary>
+    <Fact>
+    Public Sub BoletoReimpressoOfflineAtualizaOBoletoESuaCopiaConfirmada()
+        For Each tabela In {"Boleto", "BoletoConfirmado"}
+            api.Executar($"INSERT INTO {tabela} (SeuNum_Bol, Banco_Bol, DataGera_Bol, DataEmis_Bol, ValDoc_Bol, DataVenc_Bol) VALUES (21000, 21000, '2024-01-05', '2024-01-05', 100, '2024-02-10')")
+        Next
+        Dim carga = "{""cargade_boletos"":{""RetornoBoletoOffline"":{""BoletosReimpressos"":{""BoletoReimpresso"":{""Banco"":""21000"",""SeuNumero"":""21000"",""ValorBoleto"":""150.25""," &
+            """DataVencimento"":""2024-03-10T00:00:00"",""LinhaDigitavel"":""L21000"",""DataAlteracao"":""2024-03-01T00:00:00""}},""IdentificacaoBaseDeDados"":""BASE21000""}}}"
+
+        Assert.Equal("""""", api.Postar("BoletoOffline/AtualizaDadosBoletosReimpressos", carga))
+        For Each tabela In {"Boleto", "BoletoConfirmado"}
+            Assert.Equal("150.25 2024-03-10 L21000", api.Executar($"SELECT CAST(ValDoc_Bol AS varchar) + ' ' + CONVERT(varchar(10), DataVenc_Bol, 120) + ' ' + LinhaDigitavel_Bol FROM {tabela} WHERE SeuNum_Bol = 21000 AND Banco_Bol = 21000"))
+        Next
+        Assert.Equal(1, CInt(api.Executar("SELECT COUNT(*) FROM Eventos WHERE Descricao_ev = 'Importado boletos da base offline: BASE21000'")))
+    End Sub
 End Class
