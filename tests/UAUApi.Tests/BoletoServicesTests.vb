@@ -112,4 +112,78 @@ Public Class BoletoServicesTests
         Assert.Equal("""00190.50095 40144.816069 06809.350314 3 37370000000100""",
             api.Postar("BoletoServices/ObterLinhaDigitavel", "{""codigode_barras"":""00193373700000001000500940144816060680935031""}"))
     End Sub
+
+    ''' <summary>
+    ''' A client's slips (21040 due ahead, 21041 overdue): by person, in due date order with bank and sent flag; by sale,
+    ''' without the overdue one when so asked; for the phone, a page of the person's slips in due date order.
+    ''' </summary>
+    <Fact>
+    Public Sub BoletosDoClientePorPessoaPorVendaEPorPagina()
+        api.Executar("INSERT INTO Empresas (Codigo_emp, Desc_emp) VALUES (21040, 'Boletos 21040')")
+        api.Executar("INSERT INTO Obras (Empresa_obr, Cod_obr, Descr_obr) VALUES (21040, 'BC21', 'Obra 21040')")
+        api.Executar("INSERT INTO Bancos (Numero_banco, Nome_banco) VALUES (21040, 'Banco 21040')")
+        api.Executar("INSERT INTO VendaClientes (Empresa_cven, Obra_CVen, Num_CVen, Cliente_CVen, Tipo_Cven) VALUES (21040, 'BC21', 21040, 21040, 0)")
+        For Each boleto In {(21040, "2099-01-10", 1), (21041, "2020-01-10", 2)}
+            api.Executar("INSERT INTO Boleto (SeuNum_Bol, DataVenc_bol, NumArq_Bol, Banco_Bol, DataEmis_Bol, DataGera_Bol, ValDoc_Bol, LocalPgto_Bol, AgCodCed_Bol, NossoNum_Bol, Instrucao_Bol, Carteira_Bol, CampoLivre_Bol, LinhaDigitavel_Bol, OrigemBoleto_bol) " &
+                         $"VALUES ({boleto.Item1}, '{boleto.Item2}', {boleto.Item3}, 21040, '2019-12-01', '2019-12-01', 100, 'Banco', '1/2', 'N{boleto.Item1}', '', '17', '', '', 0)")
+            api.Executar($"INSERT INTO RecebAuto (SeuNum_Rea, Banco_Rea, NumParcPrc_Rea, TipoPrc_Rea, NumParcGerPrc_Rea, Empresa_rea, ObraPrc_Rea, NumVendPrc_Rea) VALUES ({boleto.Item1}, 21040, {boleto.Item3}, 'P', 1, 21040, 'BC21', 21040)")
+        Next
+
+        Dim porPessoa = JArray.Parse(api.Postar("BoletoServices/ConsultarBoletosDoCliente", "{""codPessoa"":21040,""naoMostraBoletoVencido"":false,""usuario"":"""",""tipo_usuario"":1}"))
+        Assert.Equal({"21041 N21041 Banco 21040 0-Não", "21040 N21040 Banco 21040 0-Não"}, porPessoa.Select(Function(b) $"{b("seuNumero")} {b("nossoNumero")} {b("nomeBanco")} {b("boletoEnviado")}"))
+        Dim porVenda = Linhas(api.Postar("BoletoServices/ConsultarBoletosReimpressao", "{""empresa"":21040,""obra"":""BC21"",""num_venda"":21040,""naomostraboleto_vencido"":true}"))
+        Assert.Equal({"21040"}, porVenda.Select(Function(b) CStr(b("SeuNum_Bol"))))
+        Dim pagina = Linhas(api.Postar("BoletoServices/ConsultarBoletosDoClienteMob", "{""cod_pessoa"":21040,""naomostraboleto_vencido"":false,""usuario"":"""",""limit"":1,""where_clausule"":"" Row > 1""}"))
+        Assert.Equal({"21040"}, pagina.Select(Function(b) CStr(b("SeuNum_Bol"))))
+    End Sub
+
+    Private Shared Function Linhas(texto As String) As IEnumerable(Of JToken)
+        Return CType(JArray.Parse(texto)(0), JObject).Properties().First().Value.Skip(1)
+    End Function
+
+    ''' <summary>
+    ''' A slip's status read from its confirmed copy: the status and the reason of its removal, each with its text.
+    ''' </summary>
+    <Fact>
+    Public Sub StatusDoBoletoConfirmadoComAOcorrencia()
+        api.Executar("INSERT INTO BoletoConfirmado (SeuNum_Bol, Banco_Bol, DataGera_Bol) VALUES (21030, 21030, '2024-01-05')")
+        api.Executar("INSERT INTO RecebAutoConfirmado (SeuNum_Rea, Banco_Rea, NumBol_Rea, NumParcPrc_Rea, TipoPrc_Rea, NumParcGerPrc_Rea, Empresa_Rea, ObraPrc_Rea, NumVendPrc_Rea, Status_Rea, OcorrenciaExclusao_Rea) " &
+                     "SELECT 21030, 21030, Num_Bol, 1, 'P', 1, 21030, 'BS21', 21030, 1, 10 FROM BoletoConfirmado WHERE SeuNum_Bol = 21030 AND Banco_Bol = 21030")
+
+        Dim status = JObject.Parse(api.Postar("BoletoServices/ConsultarStatusBoleto", "{""codigoBanco"":21030,""seuNumero"":21030}"))
+        Assert.Equal("1 Excluída 10 Boleto expirado", $"{status("status")} {status("descricaoStatus")} {status("ocorrencia")} {status("descricaoOcorrencia")}")
+    End Sub
+
+    ''' <summary>
+    ''' A bar code made from bank, due date, value and free field, its due factor counted again from 1000 after 2025-02-22;
+    ''' a slip already kept answers its kept bar code, and one not found is answered as such.
+    ''' </summary>
+    <Fact>
+    Public Sub CodigoDeBarrasMontadoOuGuardado()
+        api.Executar("INSERT INTO Empresas (Codigo_emp, Desc_emp) VALUES (21031, 'Barras 21031')")
+        api.Executar("INSERT INTO Pessoas (Cod_pes, Nome_pes) VALUES (21031, 'Barras 21031')")
+        api.Executar("INSERT INTO Bancos (Numero_banco, Nome_banco) VALUES (21031, 'Banco 21031')")
+        api.Executar("INSERT INTO Boleto (SeuNum_Bol, Banco_Bol, ClienteVen_Bol, Empresa_bol, DataEmis_Bol, DataGera_Bol, DataVenc_bol, BoletoBase64_bol, CodigoDeBarras_Bol) VALUES (21031, 21031, 21031, 21031, '2024-01-05', '2024-01-05', '2024-02-10', 'JVBERi0=', '21031')")
+        api.Executar("INSERT INTO RecebAuto (SeuNum_Rea, Banco_Rea, NumParcPrc_Rea, TipoPrc_Rea, NumParcGerPrc_Rea, Empresa_rea, ObraPrc_Rea, NumVendPrc_Rea) VALUES (21031, 21031, 1, 'P', 1, 21031, 'BB21', 21031)")
+        Dim barras = Function(banco As String, seuNumero As String) api.Postar("BoletoServices/ObterCodigoDeBarras",
+            "{""cod_banco"":""" & banco & """,""seu_numero"":""" & seuNumero & """,""data_venc"":""2025-03-01"",""valor_nominal"":150.25,""campo_livre"":""0500940144816060680935031""}")
+
+        Assert.Equal("""00199100700000150250500940144816060680935031""", barras("001", ""))
+        Assert.Equal("""21031""", barras("21031", "21031"))
+        Assert.Contains("não foi localizado", barras("21031", "21039"))
+    End Sub
+
+    ''' <summary>The payer's name takes " E Outro(s) " when the slip has more than one holder and the setting asks for it.</summary>
+    <Fact>
+    Public Sub NomeDoSacadoComOutrosTitulares()
+        Dim nome = Function(titulares As Integer) api.Postar("BoletoServices/ObterNomeSacado", "{""nome_sacado"":""Ana 21032"",""qtd_titular"":" & titulares & "}")
+        api.Executar("INSERT INTO ConfigGerais (Item_cfg, Configuracao_cfg, Valor_cfg) VALUES ('ConfGeral', 'wboletonomesacadoeoutros', 'Sim')")
+        Try
+            Assert.Equal("""Ana 21032 E Outro(s) """, nome(2))
+            Assert.Equal("""Ana 21032""", nome(1))
+        Finally
+            api.Executar("DELETE FROM ConfigGerais WHERE Item_cfg = 'ConfGeral' AND Configuracao_cfg = 'wboletonomesacadoeoutros'")
+        End Try
+        Assert.Equal("""Ana 21032""", nome(2))
+    End Sub
 End Class
