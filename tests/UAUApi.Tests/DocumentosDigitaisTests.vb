@@ -71,4 +71,20 @@ Public Class DocumentosDigitaisTests
         End Using
         Assert.Equal("2 2", situacao())
     End Sub
+
+    ''' <summary>
+    ''' DocuSign's consent code is written into the code setting of the latest DocuSign integration, made active; while
+    ''' that integration has no code setting the consent is refused.
+    ''' </summary>
+    <Fact>
+    Public Sub ConsentimentoDocuSignGravaOCodigoNaConfiguracao()
+        api.Executar("INSERT INTO Integracao (Nome_int, Descr_int, DataCad_int, Ativo_int) SELECT 'DocuSign', 'Assinatura 21050', '2099-12-12', 1 WHERE NOT EXISTS (SELECT 1 FROM Integracao WHERE Nome_int = 'DocuSign')")
+        Dim integracao = CInt(api.Executar("SELECT MIN(Num_int) FROM Integracao WHERE Nome_int = 'DocuSign'"))
+        Dim consentir = Function() api.Cliente.GetAsync("api/v1/DocumentosDigitais/DocuSignConsentimento?code=C21050").Result.StatusCode
+
+        Assert.Equal(Net.HttpStatusCode.BadRequest, consentir())
+        api.Executar($"INSERT INTO IntegracaoConfig (NumInt_intc, Configuracao_intc, Valor_intc, Ativo_intc) VALUES ({integracao}, 'Code Gererate', 'antigo', 0)")
+        Assert.Equal(Net.HttpStatusCode.OK, consentir())
+        Assert.Equal("C21050 True", api.Executar($"SELECT CAST(Valor_intc AS varchar(20)) + ' ' + CASE WHEN Ativo_intc = 1 THEN 'True' ELSE 'False' END FROM IntegracaoConfig WHERE NumInt_intc = {integracao} AND Configuracao_intc = 'Code Gererate'"))
+    End Sub
 End Class
