@@ -117,4 +117,94 @@ Public Class CaixaObraTests
         Dim linhas = JArray.Parse(api.Postar("CaixaObra/ConsultarExtratoCaixaObra", "{""Empresa"":16011,""Obra"":""CX17"",""CodigoPessoa"":16011,""PeriodoInicial"":""2024-03-01"",""PeriodoFinal"":""2024-03-31""}"))
         Assert.Equal({"C 60 Brita"}, linhas.Select(Function(l) $"{l("Tipo")} {CDec(l("Total"))} {l("Insumo")}"))
     End Sub
+
+    ''' <summary>Puts in the company, work (CXnn), supplier and input (CXnnnnn) of a work's cash under the code given.</summary>
+    Private Sub Cadastros(codigo As Integer)
+        api.Executar($"INSERT INTO Empresas (Codigo_emp, Desc_emp) VALUES ({codigo}, 'Caixa {codigo}')")
+        api.Executar($"INSERT INTO Obras (Empresa_obr, Cod_obr, Descr_obr) VALUES ({codigo}, 'CX{codigo \ 1000}', 'Obra {codigo}')")
+        api.Executar($"INSERT INTO Pessoas (Cod_pes, Nome_pes) VALUES ({codigo}, 'Fornecedor {codigo}')")
+        api.Executar($"INSERT INTO InsumosGeral (Cod_ins, Descr_ins) VALUES ('CX{codigo}', 'Insumo {codigo}')")
+    End Sub
+
+    Private Sub Lancar(codigo As Integer, tipo As String, quantidade As Integer, preco As Integer, pagamento As Date)
+        api.Postar("CaixaObra/GravarLancamentoCaixaObra", $"{{""CodigoPessoa"":{codigo},""CodigoEmpresa"":{codigo},""CodigoObra"":""CX{codigo \ 1000}"",""CodigoInsumo"":""CX{codigo}"",""Usuario"":""ROOT""," &
+            $"""Tipo"":""{tipo}"",""Quantidade"":{quantidade},""Preco"":{preco},""DataPagamento"":""{pagamento:yyyy-MM-dd}""}}")
+    End Sub
+
+    ''' <summary>
+    ''' A supplier's cash entries (C 100 two months ago, D 30 and C 20 last month, D 5 this month): all of them listed; last
+    ''' month's with the balance before it; and the dashboard of the last two months, with its totals and the balance of all.
+    ''' </summary>
+    <Fact>
+    Public Sub LancamentosExtratoDoMesEPainelDoFornecedor()
+        Cadastros(21060)
+        Dim mes = New Date(Today.Year, Today.Month, 1)
+        Lancar(21060, "C", 1, 100, mes.AddMonths(-2).AddDays(9))
+        Lancar(21060, "D", 1, 30, mes.AddMonths(-1).AddDays(4))
+        Lancar(21060, "C", 2, 10, mes.AddMonths(-1).AddDays(19))
+        Lancar(21060, "D", 1, 5, mes)
+        Dim pedido = "{""Empresa"":21060,""Obra"":""CX21"",""CodigoPessoa"":21060,"
+
+        Dim lancamentos = JArray.Parse(api.Postar("CaixaObra/ConsultarLancamentos", pedido & """EmpresasObras"":""""}"))
+        Assert.Equal({"C 100", "C 20", "D 30", "D 5"}, lancamentos.Select(Function(l) $"{l("Tipo")} {CDec(l("Total"))}").OrderBy(Function(l) l))
+        Dim extrato = JObject.Parse(api.Postar("CaixaObra/ConsultarExtratoSaldoMesCaixaObra", pedido & $"""PeriodoInicial"":""{mes.AddMonths(-1):yyyy-MM-dd}"",""PeriodoFinal"":""{mes.AddDays(-1):yyyy-MM-dd}""}}"))
+        Assert.Equal("100 -10 2", $"{CDec(extrato("SaldoAnterior"))} {CDec(extrato("SaldoAtual"))} {extrato("Lancamentos").Count()}")
+        Dim painel = JObject.Parse(api.Postar("CaixaObra/BuscarDadosDashboard", pedido & """Meses"":2,""EmpresasObras"":""""}"))
+        Assert.Equal("20 35 -15 85 2", $"{CDec(painel("Entradas"))} {CDec(painel("Saidas"))} {CDec(painel("Saldo"))} {CDec(painel("SaldoAtual"))} {painel("ItemsAgrupadosMensal").Count()}")
+    End Sub
+
+    ''' <summary>
+    ''' A supplier's cash requests (300 approved, 80 pending): both listed with their situation (0 approved, -1 pending); one
+    ''' asked by its key; the pending ones due from a date, with the supplier's balance (C 2 x 10 less d 1 x 5); and one by
+    ''' key whether approved or not.
+    ''' </summary>
+    <Fact>
+    Public Sub SolicitacoesDoFornecedorComSituacaoESaldo()
+        Cadastros(21070)
+        For Each solicitacao In {"300,""Vencimento"":""2024-05-10", "80,""Vencimento"":""2024-05-20"}
+            api.Postar("CaixaObra/GravarSolicitacaoCaixaObra", "{""Empresa"":21070,""Obra"":""CX21"",""Pessoa"":21070,""CodigoInsumo"":""CX21070"",""UsuarioSolicitacao"":""ROOT"",""Valor"":" & solicitacao & """}")
+        Next
+        Dim numero = Function(quanto As Integer) CInt(api.Executar($"SELECT Num_SolCx FROM SolicitacaoCaixaObra WHERE CodPes_SolCx = 21070 AND Valor_SolCx = {quanto}"))
+        api.Executar($"INSERT INTO AprovacaoCaixaObra (Num_SolCx, Status_ApCx, Usuario_ApCx) VALUES ({numero(300)}, 0, 'ANA')")
+        Lancar(21070, "C", 2, 10, #2024-05-02#)
+        Lancar(21070, "D", 1, 5, #2024-05-03#)
+
+        Dim todas = JArray.Parse(api.Postar("CaixaObra/ConsultarSolicitacaoCXOPorFornecedor", "{""CodigoFornecedor"":21070}"))
+        Assert.Equal({"300 0 Insumo 21070", "80 -1 Insumo 21070"}, todas.Select(Function(s) $"{CDec(s("Valor"))} {s("Situacao")} {s("Insumo")}").OrderByDescending(Function(s) s.Length))
+        Dim uma = JObject.Parse(api.Postar("CaixaObra/ConsultarSolicitacaoDetalheCxoPorFornecedor", $"{{""CodigoFornecedor"":21070,""CodEmpresa"":21070,""CodObra"":""CX21"",""CodSolicitacao"":{numero(80)}}}"))
+        Assert.Equal("80 Obra 21070", $"{CDec(uma("Valor"))} {uma("Obra")}")
+        ' The detailed request answers its value and balance as text, written in the site's culture (pt-BR).
+        Dim valor = Function(texto As JToken) Double.Parse(CStr(texto), New CultureInfo("pt-BR"))
+        Dim pendentes = JArray.Parse(api.Postar("CaixaObra/ConsultarSolicitacaoCaixaObraDetalhado", "{""Empresa"":21070,""Obra"":""CX21"",""Fornecedor"":""21070"",""DtVencimento"":""2024-05-01""}"))
+        Assert.Equal({$"{numero(80)} 80 15 Fornecedor 21070"}, pendentes.Select(Function(s) $"{s("codigo")} {valor(s("valor"))} {valor(s("saldoFornecedor"))} {s("nomeFornecedor")}"))
+        Dim porChave = JObject.Parse(api.Postar("CaixaObra/ConsultarSolicitacaoCaixaObraPorChave", $"{{""CodEmpresa"":""21070"",""CodObra"":""CX21"",""CodSolicitacao"":""{numero(300)}""}}"))
+        Assert.Equal(300.0, valor(porChave("valor")))
+    End Sub
+
+    ''' <summary>
+    ''' The active, confirmed inputs with a CAP found by part of their code or name, a page at a time in category and code
+    ''' order, with the number of pages.
+    ''' </summary>
+    <Fact>
+    Public Sub InsumosDoCaixaPorTextoEPagina()
+        api.Executar("INSERT INTO CAP (Codigo_cger, Desc_cger) VALUES ('CAP21080', 'Cap 21080')")
+        api.Executar("INSERT INTO InsumosGeral (Cod_ins, Descr_ins, Unid_ins, Cap_ins, AtInat_ins, Conf_ins) VALUES " &
+                     "('IC21081', 'Tijolo 21080', 'UN', 'CAP21080', 0, 1), ('IC21082', 'Telha 21080', 'UN', 'CAP21080', 0, 1), ('IC21083', 'Inativo 21080', 'UN', 'CAP21080', 1, 1), ('IC21084', 'Sem cap 21080', 'UN', NULL, 0, 1)")
+        Dim pagina = Function(numero As Integer) JObject.Parse(api.Postar("CaixaObra/ConsultarInsumosCaixaObra", "{""SearchText"":""21080"",""Page"":" & numero & ",""PageSize"":1}"))
+
+        Assert.Equal("IC21081 Tijolo 21080 SEM CATEGORIA 2", $"{pagina(1)("Lista")(0)("Codigo")} {pagina(1)("Lista")(0)("Descricao")} {pagina(1)("Lista")(0)("Categoria")} {pagina(1)("TotalPage")}")
+        Assert.Equal({"IC21082"}, pagina(2)("Lista").Select(Function(i) CStr(i("Codigo"))))
+    End Sub
+
+    ''' <summary>The phone app's settings of the work's cash: the CAP, history and financial category set for it.</summary>
+    <Fact>
+    Public Sub ConfiguracoesDoCaixaParaOCelular()
+        api.Executar("INSERT INTO ConfigGerais (Item_cfg, Configuracao_cfg, Valor_cfg) VALUES ('ConfMobile', 'wCapCO', 'CAP21090'), ('ConfMobile', 'wHistoricoCO', 'H21090'), ('ConfMobile', 'wCatMovFinancCO', 'M21090')")
+        Try
+            Dim config = JObject.Parse(api.Postar("CaixaObra/ConsultarConfigsCaixaObraMobile", "{}"))
+            Assert.Equal("CAP21090 H21090 M21090", $"{config("CAP")} {config("Historico")} {config("CategoriaMovimentacao")}")
+        Finally
+            api.Executar("DELETE FROM ConfigGerais WHERE Item_cfg = 'ConfMobile' AND Valor_cfg LIKE '%21090'")
+        End Try
+    End Sub
 End Class
