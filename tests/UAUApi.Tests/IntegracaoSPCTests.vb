@@ -72,4 +72,48 @@ Public Class IntegracaoSPCTests
             Properties().First().Value.Skip(1).Select(Function(t) CStr(t("Cod_pes"))).Where(Function(c) c.StartsWith("1513"))
         Assert.Equal({"15130"}, titulares)
     End Sub
+
+    Private Function Linhas(rota As String, json As String) As IEnumerable(Of JToken)
+        Return CType(JArray.Parse(api.Postar("IntegracaoSPC/" & rota, json))(0), JObject).Properties().First().Value.Skip(1)
+    End Function
+
+    ''' <summary>
+    ''' The installments sent to SPC in the status asked for, of the works the user works in, each with the days it was
+    ''' overdue when sent; another status and a work the user does not work in are left out.
+    ''' </summary>
+    <Fact>
+    Public Sub ParcelasEnviadasAoSPCDasObrasDoUsuario()
+        api.Executar("INSERT INTO Empresas (Codigo_emp, Desc_emp) VALUES (21100, 'SPC 21100')")
+        api.Executar("INSERT INTO Obras (Empresa_obr, Cod_obr, Descr_obr) VALUES (21100, 'SP21', 'Obra 21100'), (21100, 'SQ21', 'Outra 21100')")
+        api.Executar("INSERT INTO Pessoas (Cod_pes, Nome_pes) VALUES (21100, 'Titular 21100')")
+        api.Executar("INSERT INTO Parcelas (Tipo_par, Descricao_par) VALUES ('S21', 'Parcela 21100')")
+        api.Executar("INSERT INTO ObrUsr (Usr_uo, Obr_uo, Emp_uo) VALUES ('U21100', 'SP21', 21100)")
+        api.Executar("INSERT INTO SPCSerasa (Num_spc, Empresa_spc, Obra_spc, NumVen_spc, TipoPar_spc, NumParc_spc, NumParcGer_spc, ValParc_spc, CodPes_spc, Status_spc, EnviadoPara_spc, DataVenc_spc, DataCad_spc) VALUES " &
+            "(21100, 21100, 'SP21', 21100, 'S21', 1, 1, 500, 21100, 0, 0, '2024-01-10', '2024-01-25'), (21101, 21100, 'SP21', 21100, 'S21', 2, 1, 500, 21100, 1, 0, '2024-02-10', '2024-02-25'), " &
+            "(21102, 21100, 'SQ21', 21101, 'S21', 1, 1, 500, 21100, 0, 0, '2024-01-10', '2024-01-25')")
+
+        Dim parcelas = Linhas("ConsultarParcelasTitularEnviadasSPC", "{""status"":0,""lista_titular"":"""",""listaemp_obr"":"""",""usuario_logado"":""U21100""}")
+        Assert.Equal({"21100 Parcela 21100 Titular 21100 15"}, parcelas.Select(Function(p) $"{p("Num_spc")} {p("Descricao_par")} {p("Nome_pes")} {p("DiasDeAtrasoEnvio")}"))
+    End Sub
+
+    ''' <summary>
+    ''' The installments sent to SPC of the sales' main holders that may leave it: only those received when so asked, all
+    ''' of them otherwise.
+    ''' </summary>
+    <Fact>
+    Public Sub ParcelasParaExcluirDoSPCRecebidasOuTodas()
+        api.Executar("INSERT INTO Empresas (Codigo_emp, Desc_emp) VALUES (21110, 'SPC 21110')")
+        api.Executar("INSERT INTO Obras (Empresa_obr, Cod_obr, Descr_obr) VALUES (21110, 'SP21', 'Obra 21110')")
+        api.Executar("INSERT INTO Pessoas (Cod_pes, Nome_pes) VALUES (21110, 'Titular 21110')")
+        api.Executar("INSERT INTO Vendas (Empresa_ven, Obra_Ven, Num_Ven) VALUES (21110, 'SP21', 21110)")
+        api.Executar("INSERT INTO VendaClientes (Empresa_cven, Obra_CVen, Num_CVen, Cliente_CVen, Tipo_Cven) VALUES (21110, 'SP21', 21110, 21110, 0)")
+        api.Executar("INSERT INTO SPCSerasa (Num_spc, Empresa_spc, Obra_spc, NumVen_spc, TipoPar_spc, NumParc_spc, NumParcGer_spc, ValParc_spc, CodPes_spc, Status_spc, EnviadoPara_spc, DataVenc_spc) VALUES " &
+            "(21110, 21110, 'SP21', 21110, 'P', 1, 1, 500, 21110, 0, 0, '2024-01-10'), (21111, 21110, 'SP21', 21110, 'P', 2, 1, 500, 21110, 0, 0, '2024-02-10')")
+        api.Executar("INSERT INTO Recebidas (Empresa_rec, Obra_Rec, NumVend_Rec, NumParc_Rec, Tipo_Rec, NumParcGer_Rec, EParte_Rec) VALUES (21110, 'SP21', 21110, 1, 'P', 1, 0)")
+        Dim parcelas = Function(recebidas As Boolean) Linhas("ConsultarParcelasTitularRemessaExcluirSPC", "{""status"":0,""filtrar_portitular_principal"":true,""filtrarpor_avalista"":false," &
+            """lista_titular"":""21110"",""listaemp_obr"":"""",""filtrarso_recebidas"":" & recebidas.ToString().ToLower() & ",""naofiltrar_recebidas_parcial"":false}").Select(Function(p) CInt(p("Num_spc")))
+
+        Assert.Equal({21110}, parcelas(True))
+        Assert.Equal({21110, 21111}, parcelas(False).OrderBy(Function(n) n))
+    End Sub
 End Class
