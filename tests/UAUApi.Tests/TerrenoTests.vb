@@ -1,3 +1,5 @@
+Imports Newtonsoft.Json.Linq
+
 <Collection("Api")>
 Public Class TerrenoTests
     Private ReadOnly api As ApiFixture
@@ -19,5 +21,68 @@ Public Class TerrenoTests
 
         Assert.Equal(2, numero)
         Assert.Equal("Segunda 8160", CStr(api.Executar("SELECT Proposta_Of FROM OfertaTerreno WHERE CodTerr_Of = 'T8160' AND Num_Of = 2")))
+    End Sub
+
+    ''' <summary>
+    ''' GravarTerreno saves a plot from the web with its saldo (area less APP), its VGV (lots times lot value) and its
+    ''' boundary points in the order sent; a plot naming it as origin is its subdivision. The reads by code, by origin
+    ''' and by broker, and the check of a code, answer them.
+    ''' </summary>
+    <Fact>
+    Public Sub GravaTerrenoComCoordenadasEDesmembramento()
+        api.Permitir("VBTERRENO")
+        api.Executar("INSERT INTO Pessoas (Cod_pes, Nome_pes) VALUES (19000, 'Corretor 19000')")
+        Dim terreno = Function(codigo As String, area As Integer, extra As String) api.Postar("Terreno/GravarTerreno", "{""login_usuario"":"""",""cod_terreno"":""" & codigo & """,""desc_terreno"":""Gleba " & codigo & """," &
+            """descdetalhada_terreno"":""Perto do rio"",""area_total"":" & area & ",""area_app"":1500,""qtde_lote"":40,""valormedio_lote"":50000,""cod_responsavel"":19000,""coordenadas"":[[""-16.1"",""-49.1""],[""-16.2"",""-49.2""]]" & extra & "}")
+
+        Assert.Equal("""T19000""", terreno("T19000", 10000, ""))
+        Assert.Equal("""T19001""", terreno("T19001", 4000, ",""codigo_origem"":""T19000"",""unidarea_total"":""m2"""))
+        Assert.Equal("8500 2000000", CStr(api.Executar("SELECT CAST(CAST(AreaSaldo_Terr AS INT) AS VARCHAR(10)) + ' ' + CAST(CAST(ValorVGV_Terr AS INT) AS VARCHAR(10)) FROM Terreno WHERE Codigo_Terr = 'T19000'")))
+        Dim linhas = Function(rota As String, corpo As String, tabela As String, campos As String()) String.Join("|", JArray.Parse(api.Postar("Terreno/" & rota, corpo))(0)(tabela).Skip(1).
+            Select(Function(l) String.Join(" ", campos.Select(Function(c) CStr(l(c))))))
+
+        Assert.Equal("T19000 Gleba T19000 Corretor 19000", linhas("ConsultarTerrenoPorCodigo", "{""codigo_terreno"":""T19000""}", "Terreno", {"Codigo_Terr", "Descricao_Terr", "Nome_pes"}))
+        Assert.Equal("1 -16.1 -49.1|2 -16.2 -49.2", linhas("ConsultarCoordendasPorCodigoTerreno", "{""codigo_terreno"":""T19000""}", "CoordenadasTerreno", {"NumSeq_CoorTerr", "Latitude_CoorTerr", "Longitude_CoorTerr"}))
+        Assert.Equal("T19001 2500", linhas("ConsultarDesmembramentosPorCodigoTerrenoOrigem", "{""codigoterreno_orig"":""T19000""}", "Terreno", {"Codigo_Terr", "AreaSaldo_Terr"}))
+        Assert.Equal("T19000|T19001", linhas("ConsultarTerrenoPorCodigoAgenciador", "{""codigo_agenciador"":19000}", "Terreno", {"Codigo_Terr"}))
+        Assert.Equal("true false", api.Postar("Terreno/ExisteTerrenoComEsteCodigo", "{""codigo_terreno"":""T19001""}") & " " & api.Postar("Terreno/ExisteTerrenoComEsteCodigo", "{""codigo_terreno"":""T19009""}"))
+    End Sub
+
+    ''' <summary>
+    ''' A plot's proposals: listed with the bidder's name, read by key; one is deleted while no proposal is approved, and
+    ''' once one is, ValidarPropostaAprovada refuses another approval (but not the approved one itself) and no proposal
+    ''' can be deleted.
+    ''' </summary>
+    <Fact>
+    Public Sub PropostasDoTerrenoExcluidasAteUmaSerAprovada()
+        api.Permitir("VBTERRENO")
+        api.Executar("INSERT INTO Pessoas (Cod_pes, Nome_pes) VALUES (19010, 'Ofertante 19010')")
+        api.Executar("INSERT INTO Terreno (Codigo_Terr, Descricao_Terr) VALUES ('T19010', 'Gleba 19010')")
+        api.Executar("INSERT INTO OfertaTerreno (CodTerr_Of, Num_Of, CodOfertante_Of, Proposta_Of, TipoProposta_Of, ValorMetro_Of, Aprovado_Of) VALUES ('T19010', 1, 19010, 'Primeira', 0, 100, 0), ('T19010', 2, 19010, 'Segunda', 0, 120, 0)")
+        Dim chave = Function(num As Integer) "{""codigo_terreno"":""T19010"",""numero_proposta"":" & num & "}"
+        Dim excluir = Function(num As Integer) api.Postar("Terreno/ExcluirPropostaDoTerreno", "{""info_proposta"":{""codterr_of"":""T19010"",""num_of"":" & num & "},""usuario_logado"":""""}")
+
+        Assert.Equal("1 Primeira Ofertante 19010|2 Segunda Ofertante 19010", String.Join("|", JArray.Parse(api.Postar("Terreno/ConsultarPropostaPorCodigoTerreno", "{""codigo_terreno"":""T19010""}"))(0)("Terreno").Skip(1).
+            Select(Function(l) $"{l("Num_Of")} {l("Proposta_Of")} {l("Nome_pes")}")))
+        Assert.Equal("Segunda Gleba 19010", String.Join("|", JArray.Parse(api.Postar("Terreno/ConsultarPropostaTerrenoPorChave", chave(2)))(0)("OfertaTerreno").Skip(1).Select(Function(l) $"{l("Proposta_Of")} {l("Descricao_Terr")}")))
+        Dim info = JObject.Parse(api.Postar("Terreno/ConsultarInfoPropostaTerrenoPorChave", chave(2)))
+        Assert.Equal("Segunda 120", $"{info("proposta_of")} {info("valormetro_of")}")
+
+        Assert.Equal("true", excluir(2))
+        Assert.Equal(1L, CLng(api.Executar("SELECT COUNT(*) FROM OfertaTerreno WHERE CodTerr_Of = 'T19010'")))
+        api.Executar("UPDATE OfertaTerreno SET Aprovado_Of = 1 WHERE CodTerr_Of = 'T19010' AND Num_Of = 1")
+        Assert.Equal("false true", api.Postar("Terreno/ValidarPropostaAprovada", chave(0)) & " " & api.Postar("Terreno/ValidarPropostaAprovada", chave(1)))
+        Assert.Equal("false", excluir(1))
+        Assert.Equal(1L, CLng(api.Executar("SELECT COUNT(*) FROM OfertaTerreno WHERE CodTerr_Of = 'T19010'")))
+    End Sub
+
+    ''' <summary>A plot's linked files are those under "TERRENO " and its code, in the order of their paths.</summary>
+    <Fact>
+    Public Sub ArquivosVinculadosAoTerrenoPeloCaminho()
+        api.Executar("INSERT INTO ArquivoVinculado (Identificador_arq, Caminho_arq, UsrCad_arq, Origem_arq) VALUES ('TERRENO T19020', '\b19020.pdf', 'U19020', 1), " &
+            "('TERRENO T19020', '\a19020.jpg', 'U19020', 1), ('TERRENO T19021', '\c19021.jpg', 'U19020', 1)")
+
+        Assert.Equal("\a19020.jpg|\b19020.pdf", String.Join("|", JArray.Parse(api.Postar("Terreno/ConsultarArquivosVinculadosAoTerrenoPorCodigoTerr", "{""codigo_terreno"":""T19020""}"))(0)("Terreno").Skip(1).
+            Select(Function(l) CStr(l("Caminho_arq")))))
     End Sub
 End Class
