@@ -319,4 +319,15 @@ Public Class AtendimentoTests
         Assert.Equal("""auto14""", api.Postar("Atendimento/RetornaUsrResponsavelAtendAuto", "{""acao"":14000}"))
         Assert.Equal("""""", api.Postar("Atendimento/RetornaUsrResponsavelAtendAuto", "{""acao"":14001}"))
     End Sub
+
+    ''' <summary>The web's service configuration is the first stored one, with the category view read as off when it was never set.</summary>
+    <Fact>
+    Public Sub ConfiguracaoDoAtendimentoWeb()
+        api.Executar("INSERT INTO ConfigAtendimentoUAUWEB (AtInat_CfgAtdWeb, UsrResp_CfgAtdWeb, NumCanalComunicacao_CfgAtdWeb, PermiteAcompanhamento_CfgAtdWeb, RetorAten_CfgAtdWeb) " &
+            "SELECT 0, 'web19', 19200, 1, 0 WHERE NOT EXISTS (SELECT 1 FROM ConfigAtendimentoUAUWEB)")
+
+        Dim config = JObject.Parse(api.Postar("Atendimento/ConsultarConfiguracaoAtendimentoUAUWEB", "{}"))
+        Assert.Equal(api.Executar("SELECT TOP 1 UsrResp_CfgAtdWeb + ' ' + CAST(NumCanalComunicacao_CfgAtdWeb AS VARCHAR(10)) + ' ' + CASE WHEN VisualizaAtendCategUauWeb_CfgAtdWeb = 1 THEN 'True' ELSE 'False' END FROM ConfigAtendimentoUAUWEB ORDER BY Num_CfgAtdWeb"),
+                     $"{config("UsrResp_CfgAtdWeb")} {config("NumCanalComunicacao_CfgAtdWeb")} {config("VisualizaAtendCategUauWeb_CfgAtdWeb")}")
+    End Sub
 End Class
