@@ -153,4 +153,86 @@ Public Class QuestionarioTests
         Dim linhas = JArray.Parse(api.Postar("Questionario/ConsultarFormularioPesquisa", "{""nometela_questionario"":""TELA16"",""identificador_questionario"":""P16003""}"))(0).First.First.Skip(1)
         Assert.Equal({"16003 1", "16004 0"}, linhas.Select(Function(l) $"{l("Num_Form")} {l("Respondido")}"))
     End Sub
+
+    ''' <summary>
+    ''' The pocket questionnaires a login may import are its own and those with no one responsible; ImportarDadosQuestionario answers
+    ''' one with its form, questions, options and stored answers; ExportarDadosQuestionario writes its header and the answers of
+    ''' known options under each question's next number, with the login, and drops the pocket questionnaire.
+    ''' </summary>
+    <Fact>
+    Public Sub QuestionarioPocketImportadoEExportado()
+        api.Executar("INSERT INTO Formulario (Num_Form, Descr_Form, AtInat_form, RespObrigat_Form, Anexos_Form) VALUES (19300, 'Vistoria 19300', 0, 0, 0)")
+        api.Executar("INSERT INTO PergFormulario (Num_PergForm, NumForm_PergForm, Descr_PergForm, TipoResp_PergForm, TipoObjeto_PergForm, NumColunas_PergForm, Ordem_PergForm) VALUES (1, 19300, 'Piso', 0, 0, 1, 1), (2, 19300, 'Teto', 0, 0, 1, 2)")
+        api.Executar("INSERT INTO ValoresResp (Num_ValResp, NumForm_ValResp, NumPerg_ValResp, Resp_ValResp, ComObs_ValResp, Ordem_ValResp, ObsObrigatorio_ValResp, Peso_ValResp, Anexos_ValResp) VALUES (1, 19300, 1, 'Bom', 0, 1, 0, 1, 0), (1, 19300, 2, 'Bom', 0, 1, 0, 1, 0)")
+        api.Executar("INSERT INTO QuestionarioPocket (NumForm_qtp, Identificador_qtp, UsrCad_qtp, DataCad_qtp, Obs_qtp, UsrResp_qtp) VALUES " &
+            "(19300, 'VISTORIA 19300', 'IMP19', '2026-05-01', 'Coletado', 'IMP19'), (19301, 'VISTORIA 19301', 'IMP19', '2026-05-01', 'Livre', NULL), (19302, 'VISTORIA 19302', 'OUT19', '2026-05-01', 'Outro', 'OUT19')")
+        api.Executar("INSERT INTO RespostasQuest (NumPergForm_Resp, NumForm_Resp, IdentQuest_Resp, NumValResp_Resp, Num_Resp, Observ_Resp) VALUES (1, 19300, 'VISTORIA 19300', 1, 1, 'antes')")
+        Dim tabela = Function(dados As String) JArray.Parse(dados).SelectMany(Function(t) CType(t, JObject).Properties()).ToDictionary(Function(p) p.Name, Function(p) p.Value.Skip(1).ToList())
+
+        Assert.Equal({19300, 19301}, JArray.Parse(api.Postar("Questionario/ConsultarQuestionariosParaImportacao", "{""login"":""IMP19""}"))(0)("QuestionarioPocket").Skip(1).
+            Select(Function(l) CInt(l("NumForm_qtp"))).Where(Function(n) n >= 19300 AndAlso n <= 19302).OrderBy(Function(n) n))
+        Dim importado = tabela(api.Postar("Questionario/ImportarDadosQuestionario", JsonConvert.SerializeObject(New With {.ds_json =
+            "[{""QuestionarioImportado"":[{""NumForm_qtp"":""System.Int16"",""Identificador_qtp"":""System.String""},{""NumForm_qtp"":19300,""Identificador_qtp"":""VISTORIA 19300""}]}]"})))
+        Assert.Equal("Coletado|Vistoria 19300|Piso,Teto|1,1|antes", String.Join("|", {CStr(importado("Questionario").Single()("Obs_qtp")), CStr(importado("Formulario").Single()("Descr_Form")),
+            String.Join(",", importado("PergFormulario").Select(Function(l) CStr(l("Descr_PergForm")))), String.Join(",", importado("ValoresResp").Select(Function(l) CStr(l("Num_ValResp")))), CStr(importado("RespostaQuest").Single()("Observ_Resp"))}))
+
+        Dim resposta = Function(pergunta As Integer, opcao As Integer, num As Integer, obs As String) $",{{""NumPergForm_Resp"":{pergunta},""NumForm_Resp"":19300,""IdentQuest_Resp"":""VISTORIA 19300"",""NumValResp_Resp"":{opcao},""Num_Resp"":{num},""Observ_Resp"":""{obs}""}}"
+        api.Postar("Questionario/ExportarDadosQuestionario", JsonConvert.SerializeObject(New With {.num_form = 19300, .identificador = "VISTORIA 19300", .login = "IMP19", .mdata_aplicacao = "2026-05-02",
+            .dsrespostas_quest_json = "[{""RespostasQuest"":[{""NumPergForm_Resp"":""System.Int16"",""NumForm_Resp"":""System.Int16"",""IdentQuest_Resp"":""System.String"",""NumValResp_Resp"":""System.Int32"",""Num_Resp"":""System.Int32"",""Observ_Resp"":""System.String""}" &
+                resposta(1, 1, 1, "piso ok") & resposta(2, 1, 1, "teto ok") & resposta(2, 9, 2, "sem opcao") & "]}]"}))
+        Assert.Equal("IMP19 2026-05-02", CStr(api.Executar("SELECT UsrCad_Quest + ' ' + CONVERT(VARCHAR(10), DataAplica_Quest, 120) FROM Questionario WHERE NumForm_Quest = 19300 AND Identificador_Quest = 'VISTORIA 19300'")))
+        Dim observacao = Function(pergunta As Integer, num As Integer) CStr(api.Executar($"SELECT Observ_Resp FROM RespostasQuest WHERE NumForm_Resp = 19300 AND NumPergForm_Resp = {pergunta} AND Num_Resp = {num} AND UsrCad_Resp {If(num = 1 AndAlso pergunta = 1, "IS NULL", "= 'IMP19'")}"))
+        Assert.Equal({"antes", "piso ok", "teto ok"}, {observacao(1, 1), observacao(1, 2), observacao(2, 1)})
+        Assert.Equal(3L, CLng(api.Executar("SELECT COUNT(*) FROM RespostasQuest WHERE NumForm_Resp = 19300")))
+        Assert.Equal(0L, CLng(api.Executar("SELECT COUNT(*) FROM QuestionarioPocket WHERE NumForm_qtp = 19300")))
+    End Sub
+
+    ''' <summary>
+    ''' A screen's survey forms for a register (ConsultarFormPesquisaVinculado: those tied to the register only) and for a
+    ''' supplier (ConsultarFormPesquisaVincFornecedor: all of the screen), each told answered for the identifier, with the
+    ''' forms of another screen already answered for it.
+    ''' </summary>
+    <Fact>
+    Public Sub FormulariosDaTelaVinculadosAoRegistroEAoFornecedor()
+        api.Executar("INSERT INTO Formulario (Num_Form, Descr_Form, AtInat_form, RespObrigat_Form, Anexos_Form) VALUES (19310, 'Obra', 0, 0, 0), (19311, 'Entrega', 0, 0, 0), (19312, 'Outra', 0, 0, 0)")
+        api.Executar("INSERT INTO FormTipoPesq (NumForm_ftp, CodFrm_ftp) VALUES (19310, 'TELA19'), (19311, 'TELA19'), (19312, 'TELA19B')")
+        api.Executar("INSERT INTO FormTipoPesqReg (NumForm_ftpR, CodFrm_ftpR, Identificador_ftpR) VALUES (19310, 'TELA19', 'REG19')")
+        api.Executar("INSERT INTO Questionario (NumForm_Quest, Identificador_Quest) VALUES (19310, 'P19310'), (19312, 'P19310')")
+        Dim formularios = Function(rota As String, extra As String) String.Join("|", JArray.Parse(api.Postar("Questionario/" & rota, "{""nometela_questionario"":""TELA19"",""identificador_questionario"":""P19310""" & extra & "}"))(0).First.First.Skip(1).
+            Select(Function(l) $"{l("Num_Form")} {l("StatusForm")} {l("Respondido")}").OrderBy(Function(l) l))
+
+        Assert.Equal("19310 0 1|19312 1 1", formularios("ConsultarFormPesquisaVinculado", ",""vinculo_registro"":""REG19"""))
+        Assert.Equal("19310 0 1|19311 0 0|19312 1 1", formularios("ConsultarFormPesquisaVincFornecedor", ""))
+    End Sub
+
+    ''' <summary>ConsultarQuestionario builds a stored questionnaire from constant, key and company: its creator, each question with its options and the one answered.</summary>
+    <Fact>
+    Public Sub QuestionarioMontadoPelaConstanteChaveEEmpresa()
+        api.Executar("INSERT INTO Formulario (Num_Form, Descr_Form, AtInat_form, RespObrigat_Form, Anexos_Form) VALUES (19320, 'Entrega 19320', 0, 0, 0)")
+        api.Executar("INSERT INTO PergFormulario (Num_PergForm, NumForm_PergForm, Descr_PergForm, TipoResp_PergForm, TipoObjeto_PergForm, NumColunas_PergForm, Ordem_PergForm) VALUES (1, 19320, 'Chaves', 0, 0, 1, 1)")
+        api.Executar("INSERT INTO ValoresResp (Num_ValResp, NumForm_ValResp, NumPerg_ValResp, Resp_ValResp, ComObs_ValResp, Ordem_ValResp, ObsObrigatorio_ValResp, Peso_ValResp, Anexos_ValResp) VALUES (1, 19320, 1, 'Sim', 0, 1, 0, 1, 0), (2, 19320, 1, 'Nao', 0, 2, 0, 0, 0)")
+        api.Executar("INSERT INTO Questionario (NumForm_Quest, Identificador_Quest, UsrCad_Quest, DataCad_Quest) VALUES (19320, 'OBRA K19320-19320', 'ANA19', '2026-04-01')")
+        api.Executar("INSERT INTO RespostasQuest (NumPergForm_Resp, NumForm_Resp, IdentQuest_Resp, NumValResp_Resp, Num_Resp, UsrCad_Resp) VALUES (1, 19320, 'OBRA K19320-19320', 2, 1, 'ANA19')")
+
+        Dim quest = JObject.Parse(api.Postar("Questionario/ConsultarQuestionario", "{""num_form"":19320,""descricao_quest"":""Entrega"",""chave_coment"":""K19320"",""constante_coment"":""OBRA"",""empresa_coment"":19320,""preencheform_para_pesquisa"":false}"))
+        Dim pergunta = quest("Perguntas_Quest").Single()
+        Assert.Equal("OBRA K19320-19320 False ANA19 Chaves", $"{quest("Identificador_Quest")} {quest("Novo_Quest")} {quest("UsrCad_Quest")} {pergunta("Descr_PergForm")}")
+        Assert.Equal({"Sim False", "Nao True"}, pergunta("Respostas_PergForm").Select(Function(r) $"{r("Descricao_Resp")} {r("ItemRespondido_Resp")}"))
+    End Sub
+
+    ''' <summary>ImportarDadosFVSQuestionario adds to the data set sent the service check record named by a REGCONTSERVICO identifier, with its company, work and service.</summary>
+    <Fact>
+    Public Sub DadosDaFvsDoQuestionario()
+        api.Executar("INSERT INTO AnexoChaveVinculo (Constante_acv, Tabela_acv, CampoAnexo_acv, CampoEmpresa_acv, Chave_acv) SELECT 'REGCONTSERVICO', 'RegistroControleServico', 'Anexos_ContServ', 'Emp_ContServ', " &
+            "'Num_ContServ-CodServico_ContServ-Obra_ContServ' WHERE NOT EXISTS (SELECT 1 FROM AnexoChaveVinculo WHERE Constante_acv = 'REGCONTSERVICO')")
+        api.Executar("INSERT INTO Empresas (Codigo_emp, Desc_emp) VALUES (19330, 'Construtora 19330')")
+        api.Executar("INSERT INTO Obras (Empresa_obr, Cod_obr, Descr_obr) VALUES (19330, 'Q1933', 'Torre 19330')")
+        api.Executar("INSERT INTO Composicoes (Cod_comp, Descr_comp, Unid_comp) VALUES ('S19330', 'Alvenaria 19330', 'M2')")
+        api.Executar("INSERT INTO RegistroControleServico (Num_ContServ, CodServico_ContServ, Emp_ContServ, Obra_ContServ, Aprovado_ContServ, Anotacao_ContServ) VALUES (19330, 'S19330', 19330, 'Q1933', 0, 'Conferir prumo')")
+
+        Dim dados = JArray.Parse(api.Postar("Questionario/ImportarDadosFVSQuestionario", JsonConvert.SerializeObject(New With {.identificador = "REGCONTSERVICO 19330-S19330-Q1933-19330",
+            .ds_questionario_json = "[{""Questionario"":[{""NumForm_qtp"":""System.Int16""}]}]"}))).SelectMany(Function(t) CType(t, JObject).Properties()).ToDictionary(Function(p) p.Name, Function(p) p.Value.Skip(1).FirstOrDefault())
+        Assert.Equal("Conferir prumo Alvenaria 19330|Construtora 19330|Torre 19330|Alvenaria 19330", String.Join("|", {$"{dados("FVS")("Anotacao_ContServ")} {dados("FVS")("Descr_comp")}",
+            CStr(dados("Empresa")("Desc_emp")), CStr(dados("Obras")("Descr_obr")), CStr(dados("Composicoes")("Descr_comp"))}))
+    End Sub
 End Class
