@@ -1040,6 +1040,7 @@ Public Class GerInadimplenciaRecuperacao
 
             End With
 
+            If rsFinal.RecordCount > 0 Then rsFinal.MoveFirst()
             Return rsFinal
         Catch ex As Exception
             Throw

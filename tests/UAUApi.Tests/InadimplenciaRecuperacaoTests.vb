@@ -182,4 +182,32 @@ Public Class InadimplenciaRecuperacaoTests
 
         Assert.Equal({"U10016"}, Linhas(api.Postar("InadimplenciaRecuperacao/ConsultarResponsaveis", "{""nome_responsavel"":""Responsavel 10016""}")).Select(Function(l) CStr(l("Login_usr"))))
     End Sub
+
+    ''' <summary>
+    ''' ConsultarParcelaInadimplente answers a sale's most overdue installment with its days late. The recovery grid of the
+    ''' works listed holds the recoveries not in the statuses left out, each told whether it has a pending or a current stage
+    ''' (those with no active stage of the responsible asked for left out), and the login's overdue sales with no active recovery.
+    ''' </summary>
+    <Fact>
+    Public Sub ParcelaInadimplenteEGradeDeRecuperacoes()
+        api.Executar("INSERT INTO Empresas (Codigo_emp, Desc_emp) VALUES (19600, 'Empresa 19600')")
+        api.Executar("INSERT INTO Obras (Empresa_obr, Cod_obr, Descr_obr) VALUES (19600, 'IR19', 'Residencial 19600')")
+        api.Executar("INSERT INTO Pessoas (Cod_pes, Nome_pes) VALUES (19600, 'Devedor 19600'), (19601, 'Devedor 19601')")
+        api.Executar("INSERT INTO ObrUsr (Usr_uo, Emp_uo, Obr_uo) VALUES ('', 19600, 'IR19')")
+        api.Executar("INSERT INTO ContasReceber (NumParc_Prc, Tipo_Prc, NumParcGer_Prc, Empresa_prc, Obra_Prc, NumVend_prc, Data_Prc, Valor_Prc, Cliente_Prc) VALUES " &
+            "(2, 'P', 2, 19600, 'IR19', 19600, '2024-02-10', 100, 19600), (1, 'P', 1, 19600, 'IR19', 19600, '2024-01-10', 100, 19600), (3, 'P', 3, 19600, 'IR19', 19600, '2099-01-10', 100, 19600), " &
+            "(1, 'P', 1, 19600, 'IR19', 19601, '2024-03-10', 100, 19601), (1, 'P', 1, 19600, 'IR19', 19602, '2024-03-10', 100, 19601)")
+        api.Executar("INSERT INTO InadimpEtapaGeral (Num_ieg, DiasAtraso_ieg, TituloEtapa_ieg, Descr_ieg, UsrCad_ieg, DataCad_ieg, AtInat_ieg) VALUES (19600, 10, 'Aviso 19600', 'Carta', '', '2024-01-01', 0)")
+        api.Executar("INSERT INTO InadimpRecup (Num_iep, Empresa_iep, Obra_iep, NumVend_iep, NumParc_iep, TipoPrc_iep, NumParcGer_iep, DataCad_iep, UsrCad_iep, Status_iep) VALUES " &
+            "(19600, 19600, 'IR19', 19600, 1, 'P', 1, '2024-03-01', '', 0), (19602, 19600, 'IR19', 19602, 1, 'P', 1, '2024-03-01', '', 2)")
+        api.Executar("INSERT INTO InadimpEtapa (NumIep_ine, Num_ine, NumIeg_ine, AtInat_ine, UsrResp_ine, Pendente_ine) VALUES (19600, 1, 19600, 0, 'resp19', 1)")
+
+        Dim parcela = Linhas(api.Postar("InadimplenciaRecuperacao/ConsultarParcelaInadimplente", "{""empresa"":19600,""obra"":""IR19"",""venda"":19600}")).Single()
+        Assert.Equal($"1 {(Date.Today - #2024-01-10#).Days}", $"{parcela("NumParc_Prc")} {parcela("DiasDeAtraso")}")
+        Dim grade = Function(responsavel As String) String.Join("|", Linhas(api.Postar("InadimplenciaRecuperacao/ConsultarGridRecuperacao", "{""listaemp_obr"":""19600|IR19"",""listade_status"":""2"",""usuario_responsavel"":""" & responsavel & """}")).
+            Where(Function(l) CInt(l("Empresa_iep")) = 19600).Select(Function(l) $"{l("Num_iep")} {l("NumVend_iep")} {l("Nome_pes")} {l("Status_iep")} {l("PossuiPendente")} {l("PossuiEtapa")}"))
+        Dim atrasadas = "|0 19601 Devedor 19601 3 FALSE FALSE|0 19602 Devedor 19601 3 FALSE FALSE"
+        Assert.Equal("19600 19600 Devedor 19600 0 TRUE TRUE" & atrasadas, grade(""))
+        Assert.Equal(atrasadas.Substring(1), grade("outro19"))
+    End Sub
 End Class
