@@ -235,4 +235,11 @@ Public Class QuestionarioTests
         Assert.Equal("Conferir prumo Alvenaria 19330|Construtora 19330|Torre 19330|Alvenaria 19330", String.Join("|", {$"{dados("FVS")("Anotacao_ContServ")} {dados("FVS")("Descr_comp")}",
             CStr(dados("Empresa")("Desc_emp")), CStr(dados("Obras")("Descr_obr")), CStr(dados("Composicoes")("Descr_comp"))}))
     End Sub
+
+    ''' <summary>RetornarDataWebService answers the server's date and time.</summary>
+    <Fact>
+    Public Sub DataDoServidor()
+        Dim data = JsonConvert.DeserializeObject(Of Date)(api.Postar("Questionario/RetornarDataWebService", "{}"))
+        Assert.InRange(data, Date.Now.AddMinutes(-1), Date.Now.AddMinutes(1))
+    End Sub
 End Class
