@@ -934,7 +934,8 @@ namespace SqlServerStandIn
             return t;
         }
 
-        /// <summary>'+' joins text where one of the operands of its chain is text: a string, a text variable or a conversion to text.</summary>
+        /// <summary>'+' joins text where one of the operands of its chain is text: a string, a text variable, a conversion to text,
+        /// or an ISNULL/COALESCE with a string argument or a CASE with a string result (a CASE ... END stands in the chain as one operand).</summary>
         private static void MarkConcatenation(List<SqlToken> t, Func<string, object> variable)
         {
             for (int i = 0; i < t.Count; i++)
@@ -944,25 +945,29 @@ namespace SqlServerStandIn
                 // The chain: back and forth to a ',' or a keyword at this depth.
                 for (int j = i - 1; j >= 0; j--)
                 {
-                    if (t[j].IsSymbol(")")) depth++;
-                    else if (t[j].IsSymbol("(")) { if (depth == 0) break; depth--; }
+                    if (t[j].IsSymbol(")") || t[j].Is("END")) depth++;
+                    else if (t[j].IsSymbol("(") || t[j].Is("CASE")) { if (depth == 0) break; depth--; }
                     else if (depth == 0 && (t[j].IsSymbol(",") || t[j].IsSymbol("=") || t[j].IsSymbol("<") || t[j].IsSymbol(">") || (t[j].Kind == TokenKind.Word && IsClauseWord(t[j])))) break;
                     from = j;
                 }
                 depth = 0;
                 for (int j = i + 1; j < t.Count; j++)
                 {
-                    if (t[j].IsSymbol("(")) depth++;
-                    else if (t[j].IsSymbol(")")) { if (depth == 0) break; depth--; }
+                    if (t[j].IsSymbol("(") || t[j].Is("CASE")) depth++;
+                    else if (t[j].IsSymbol(")") || t[j].Is("END")) { if (depth == 0) break; depth--; }
                     else if (depth == 0 && (t[j].IsSymbol(",") || t[j].IsSymbol("=") || t[j].IsSymbol("<") || t[j].IsSymbol(">") || (t[j].Kind == TokenKind.Word && IsClauseWord(t[j])))) break;
                     to = j;
                 }
                 bool text = false;
                 depth = 0;
+                int group = -1; // where the operand at depth 1 opens
                 for (int j = from; j <= to && !text; j++)
                 {
-                    if (t[j].IsSymbol("(")) depth++;
-                    if (t[j].IsSymbol(")")) depth--;
+                    if (t[j].IsSymbol("(") || t[j].Is("CASE")) { if (depth++ == 0) group = j; }
+                    if (t[j].IsSymbol(")") || t[j].Is("END")) depth--;
+                    if (depth == 1 && t[j].Kind == TokenKind.String && (t[j - 1].Is("THEN") || t[j - 1].Is("ELSE")
+                        || (group > 0 && (t[group - 1].Is("IFNULL") || t[group - 1].Is("COALESCE")) && (t[j - 1].IsSymbol(",") || t[j - 1].IsSymbol("(")))))
+                        text = true;
                     if (depth != 0) continue;
                     if (t[j].Kind == TokenKind.String) text = true;
                     if (t[j].Kind == TokenKind.Variable && variable != null && variable(t[j].Text) is string) text = true;
@@ -973,8 +978,8 @@ namespace SqlServerStandIn
                 depth = 0;
                 for (int j = from; j <= to; j++)
                 {
-                    if (t[j].IsSymbol("(")) depth++;
-                    if (t[j].IsSymbol(")")) depth--;
+                    if (t[j].IsSymbol("(") || t[j].Is("CASE")) depth++;
+                    if (t[j].IsSymbol(")") || t[j].Is("END")) depth--;
                     if (depth == 0 && t[j].IsSymbol("+")) t[j] = Sym("||");
                 }
             }

@@ -97,6 +97,17 @@ namespace Backend.Tests
         }
 
         [Fact]
+        public void TextOfAnIsNullOrACaseJoinsWithPlusAndNumbersStillAdd()
+        {
+            using (var c = _db.Open())
+            {
+                Assert.Equal("ab", Scalar(c, "SELECT COALESCE(NULL, 'a') + ISNULL(NULL, 'b')"));
+                Assert.Equal("ab", Scalar(c, "SELECT CASE WHEN 1 = 1 THEN 'a' END + CASE WHEN 1 = 0 THEN 'x' ELSE 'b' END"));
+                Assert.Equal(3, Convert.ToInt32(Scalar(c, "SELECT ISNULL(NULL, 2) + CASE WHEN 'a' = 'a' THEN 1 ELSE 0 END")));
+            }
+        }
+
+        [Fact]
         public void DeleteThroughAJoinRemovesOnlyTheRowsTheJoinSelects()
         {
             using (var c = _db.Open())
