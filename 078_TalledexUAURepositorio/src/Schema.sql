@@ -912,7 +912,7 @@ CREATE TABLE [AcordoCorporativoServicos] (
     [Observacao_acs] VARCHAR(500),
     [Unid_acs] VARCHAR(5),
     [Multiplo_acs] NUMERIC(18,6),
-    PRIMARY KEY ([Num_acs], [Num_acs])
+    PRIMARY KEY ([Num_acs])
 );
 CREATE TABLE [AcordoCorporativoServicosUF] (
     [ID_acsuf] INT IDENTITY(1,1),
@@ -1266,7 +1266,7 @@ CREATE TABLE [AplicacaoInsumoPisCofins] (
     [PorcCofins_aipc] NUMERIC(18,15),
     [NumSTPis_aipc] INT,
     [NumSTCofins_aipc] INT,
-    PRIMARY KEY ([Num_aipc], [Num_aipc])
+    PRIMARY KEY ([Num_aipc])
 );
 CREATE TABLE [AplicacaoProdInsumo] (
     [Num_api] SMALLINT,
@@ -6527,7 +6527,7 @@ CREATE TABLE [GrupoPatrimonio] (
     [Descricao_GrPat] VARCHAR(80),
     [DataAlt_GrPat] DATETIME,
     [UsrAlt_GrPat] VARCHAR(8),
-    PRIMARY KEY ([Codigo_GrPat], [Codigo_GrPat])
+    PRIMARY KEY ([Codigo_GrPat])
 );
 CREATE TABLE [GrupoRelacionamento] (
     [Num_grlc] INT,
@@ -7743,7 +7743,7 @@ CREATE TABLE [ItensDeEstrutura] (
     [Desc_cger] VARCHAR(50),
     [Anexos_Cger] TINYINT,
     [AtInat_cger] TINYINT,
-    PRIMARY KEY ([Codigo_cger], [Codigo_cger])
+    PRIMARY KEY ([Codigo_cger])
 );
 CREATE TABLE [ItensDevolucaoMaterial] (
     [NumDev_idm] INT,
@@ -10034,7 +10034,7 @@ CREATE TABLE [ParametroGeral] (
     [ConsParam_pgr] TINYINT,
     [Restrito_pgr] BIT,
     [MultiSelecao_pgr] BIT,
-    PRIMARY KEY ([IntExtCons_pgr], [NumCons_pgr], [Parametro_pgr], [NumCons_pgr])
+    PRIMARY KEY ([IntExtCons_pgr], [NumCons_pgr], [Parametro_pgr])
 );
 CREATE TABLE [ParametroRescisao] (
     [NumCapRH_pRes] INT,
@@ -11627,7 +11627,7 @@ CREATE TABLE [PropostaRecebePgtoCartao] (
     [Conta_prpc] VARCHAR(20),
     [NumEs_prpc] INT,
     [EntSai_prpc] TINYINT,
-    PRIMARY KEY ([NumPrpg_prpc], [NumPrpg_prpc])
+    PRIMARY KEY ([NumPrpg_prpc])
 );
 CREATE TABLE [PropostaShopping] (
     [NumProp_psh] INT,
@@ -13266,7 +13266,7 @@ CREATE TABLE [SituacaoMilitar] (
 CREATE TABLE [SituacaoRAIS] (
     [Codigo_SitR] VARCHAR(2),
     [Descricao_SitR] VARCHAR(30),
-    PRIMARY KEY ([Codigo_SitR], [Descricao_SitR], [Descricao_SitR], [Descricao_SitR], [Descricao_SitR])
+    PRIMARY KEY ([Codigo_SitR])
 );
 CREATE TABLE [SituacaoTributaria] (
     [Num_st] INT,
@@ -13354,7 +13354,7 @@ CREATE TABLE [SubGrupoPatrimonio] (
     [DataAlt_SubGrPat] DATETIME,
     [CodGrPat_SubGrPat] INT,
     [UsrAlt_SubGrPat] VARCHAR(8),
-    PRIMARY KEY ([Codigo_SubGrPat], [Codigo_SubGrPat])
+    PRIMARY KEY ([Codigo_SubGrPat])
 );
 CREATE TABLE [TabAjusteApuracaoICMS] (
     [Codigo_taai] VARCHAR(10),
@@ -14341,7 +14341,7 @@ CREATE TABLE [VendaDescontoImposto] (
     [HistLanc_vdi] VARCHAR(500),
     [Num_vdi] BIGINT IDENTITY(1,1),
     [TipoImposto_vdi] TINYINT,
-    PRIMARY KEY ([Num_vdi], [Num_vdi])
+    PRIMARY KEY ([Num_vdi])
 );
 CREATE TABLE [VendaDescontoImpostoHist] (
     [Empresa_vdih] SMALLINT,
