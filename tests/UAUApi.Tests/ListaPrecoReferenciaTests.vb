@@ -19,4 +19,21 @@ Public Class ListaPrecoReferenciaTests
             "{""codigo_fornecedor"":8110,""statuslista_fornecedor"":1}"))(0), JObject).Properties().First().Value.Skip(1)
         Assert.Equal({"Enviada 8110"}, listas.Select(Function(l) CStr(l("Descricao_lpr"))))
     End Sub
+
+    ''' <summary>A supplier's items are checked against the inputs all at once: of three codes, only the one not registered is named.</summary>
+    <Fact>
+    Public Sub ItensDoFornecedorSemInsumoCadastradoSaoApontados()
+        api.Executar("INSERT INTO Pessoas (Cod_pes, Nome_pes) VALUES (25010, 'Fornecedor 25010')")
+        api.Executar("INSERT INTO InsumosGeral (Cod_ins, Descr_ins, Unid_ins) VALUES ('I25011', 'Areia', 'M3'), ('I25012', 'Brita', 'M3')")
+        Dim lista = api.Executar("INSERT INTO ListaPrecoReferencia (Descricao_lpr, Status_lpr) VALUES ('Lista 25010', 0); SELECT NumLista_lpr FROM ListaPrecoReferencia WHERE Descricao_lpr = 'Lista 25010'")
+
+        Dim resposta = api.Cliente.PostAsync("api/v1/ListaPrecoReferencia/AtualizarItemFornecedor", New StringContent(
+            $"{{""NumeroLista"":{lista},""CodigoFornecedor"":25010,""DataInicio"":""2026-01-01"",""DataTermino"":""2026-12-31"",""Contato"":""Ana"",""ItensPorFornecedor"":[" &
+            String.Join(",", {"I25011", "I25012", "I25013"}.Select(Function(c) $"{{""CodigoItem"":""{c}"",""PrecoItem"":1,""TipoFrete"":0}}")) & "]}",
+            Text.Encoding.UTF8, "application/json")).Result
+        Assert.Equal(Net.HttpStatusCode.BadRequest, resposta.StatusCode)
+        Dim mensagem = resposta.Content.ReadAsStringAsync().Result
+        Assert.Contains("I25013", mensagem)
+        Assert.DoesNotContain("I25011", mensagem)
+    End Sub
 End Class

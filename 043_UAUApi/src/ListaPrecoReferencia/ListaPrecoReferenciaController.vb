@@ -341,7 +341,7 @@ Namespace ListaPrecoReferencia
                 'Valida se a unidade padrão do insumo existe
                 Dim itens As List(Of String) = request.ItensPorFornecedor.Select(Function(x) x.CodigoItem).ToList()
 
-                Dim repositorioInsumosGeral As Talledex.UAU.Repositorio.InsumosGeral = complGerInsumosGeral.ConsultarInsumosGeralPorChaves(String.Join("','", itens.Select(Function(x) If(x, String.Empty).Replace("'", "''")).ToArray()), False)
+                Dim repositorioInsumosGeral As Talledex.UAU.Repositorio.InsumosGeral = complGerInsumosGeral.ConsultarInsumosGeralPorChaves("'" & String.Join("','", itens.Select(Function(x) If(x, String.Empty).Replace("'", "''")).ToArray()) & "'", True)
 
                 repositorioInsumosDBInfoGeralList = (From item In repositorioInsumosGeral.GetDataSet.Tables(0)
                                                      Select New InsumosGeralInfo() With {
