@@ -135,15 +135,15 @@ namespace Talledex.UAU.ChavePix
                         return false;
                     }
 
-                    // Caso marcou chave padrao, faz insert marcando ativo (1).
+                    // Caso marcou chave padrao, faz insert marcando ativo (0).
                     if (dados.chavePixPadrao == 1)
                     {
                         // Limpa chave pix padrao caso exista uma.
                         Pessoa.RetirarChavePixPadrao(CodigoPessoa); 
 
-                        // A new default key is always stored as active (1); a non-default key
+                        // A new default key is always stored as active (0); a non-default key
                         // keeps whatever ativoInativo the caller sent.
-                        dados.ativoInativo = 1;
+                        dados.ativoInativo = 0;
                     }
 
                     // Insere nova chave.
@@ -207,8 +207,8 @@ namespace Talledex.UAU.ChavePix
                         // Limpa chave pix padrao caso exista uma.
                         Pessoa.RetirarChavePixPadrao(CodigoPessoa);
 
-                        // Unlike insertion, a key made default on update is stored with
-                        // ativoInativo 0.
+                        // As on insertion, a key made default on update is stored with
+                        // ativoInativo 0 (active).
                         dados.ativoInativo = 0;
                     }
 

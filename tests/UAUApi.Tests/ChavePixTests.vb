@@ -9,7 +9,10 @@ Public Class ChavePixTests
         Me.api = api
     End Sub
 
-    ''' <summary>A default key registered for a person's CPF is stored active and comes back in the person's keys.</summary>
+    ''' <summary>
+    ''' A default key registered for a person's CPF is stored active (0, as the active-key lookup reads it) and comes back
+    ''' in the person's keys; another person can't then register it.
+    ''' </summary>
     <Fact>
     Public Sub ChavePadraoCadastradaFicaAtivaEVoltaNaConsulta()
         api.Permitir("FIPIXPGTO")
@@ -20,9 +23,14 @@ Public Class ChavePixTests
             Text.Encoding.UTF8, "application/json")).Result
         Assert.True(resposta.StatusCode = HttpStatusCode.Created, resposta.Content.ReadAsStringAsync().Result)
 
-        Assert.Equal(1, CInt(api.Executar("SELECT AtInat_pespix FROM PessoaChavePix WHERE CodPes_pespix = 7002 AND Chave_pespix = 'pix7000@exemplo.com'")))
+        Assert.Equal(0, CInt(api.Executar("SELECT AtInat_pespix FROM PessoaChavePix WHERE CodPes_pespix = 7002 AND Chave_pespix = 'pix7000@exemplo.com'")))
         Dim chaves = JArray.Parse(api.Cliente.GetStringAsync("api/v1/ChavePix/Pessoas/Consultar/70000000702").Result)
         Assert.Equal({"pix7000@exemplo.com 2 1"}, chaves.Select(Function(c) $"{c("chavePix")} {c("tipoChavePix")} {c("chavePixPadrao")}"))
+
+        api.Executar("INSERT INTO Pessoas (Cod_pes, Nome_pes, Cpf_pes) VALUES (25000, 'Pix 25000', '25000000001')")
+        Dim outra = Enviar("Cadastrar", "{""cpfCnpj"":""25000000001"",""chavePix"":""pix7000@exemplo.com"",""tipoChavePix"":2,""chavePixPadrao"":0,""ativoInativo"":0}")
+        Assert.Equal(HttpStatusCode.BadRequest, outra.StatusCode)
+        Assert.Contains("ativa para a pessoa 7002", outra.Content.ReadAsStringAsync().Result)
     End Sub
 
     ''' <summary>
