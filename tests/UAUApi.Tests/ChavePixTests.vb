@@ -64,6 +64,50 @@ Public Class ChavePixTests
         Assert.Equal("b21001@exemplo.com 1", api.Executar("SELECT MIN(Chave_pespix) + ' ' + CAST(COUNT(*) AS varchar) FROM PessoaChavePix WHERE CodPes_pespix = 21001"))
     End Sub
 
+    ''' <summary>
+    ''' Each key type is checked by its format before it is stored: a phone of digits only, an e-mail with user and domain,
+    ''' a CPF or CNPJ (mask allowed) whose check digits agree and a random key of at most 36 characters; a refused key is
+    ''' answered with its type's message and not stored.
+    ''' </summary>
+    <Fact>
+    Public Sub ChaveDeCadaTipoSoEGravadaNoFormatoDoTipo()
+        api.Permitir("FIPIXPGTO")
+        api.Executar("INSERT INTO Pessoas (Cod_pes, Nome_pes, Cpf_pes) VALUES (26000, 'Pix 26000', '26000000001')")
+        Dim cadastrar = Function(tipo As Integer, chave As String)
+                            Dim resposta = Enviar("Cadastrar", "{""cpfCnpj"":""26000000001"",""chavePix"":""" & chave & """,""tipoChavePix"":" & tipo & ",""chavePixPadrao"":0,""ativoInativo"":1}")
+                            Return $"{CInt(resposta.StatusCode)} {resposta.Content.ReadAsStringAsync().Result}"
+                        End Function
+
+        Assert.Matches("^400 .*Verifique se o CELULAR", cadastrar(1, "1199999abcd"))
+        Assert.Matches("^400 .*Verifique se o EMAIL", cadastrar(2, "pix26000.exemplo.com"))
+        Assert.Matches("^400 .*Verifique o CPF/CNPJ", cadastrar(3, "529.982.247-24"))
+        Assert.Matches("^400 .*Verifique o CPF/CNPJ", cadastrar(3, "11.222.333/0001-80"))
+        Assert.Matches("^400 .*Verifique se a CHAVE ALEAT", cadastrar(4, New String("a"c, 37)))
+        Assert.StartsWith("201", cadastrar(3, "529.982.247-25"))
+        Assert.StartsWith("201", cadastrar(3, "11.222.333/0001-81"))
+        Assert.Equal("11.222.333/0001-81 529.982.247-25 2", api.Executar("SELECT MIN(Chave_pespix) + ' ' + MAX(Chave_pespix) + ' ' + CAST(COUNT(*) AS varchar(5)) FROM PessoaChavePix WHERE CodPes_pespix = 26000"))
+    End Sub
+
+    ''' <summary>
+    ''' A key that another person holds active (0 in the active column) is refused naming that person, one the person already
+    ''' holds is refused too, and a CPF/CNPJ of no person is answered 200 with a message; none of them is stored.
+    ''' </summary>
+    <Fact>
+    Public Sub ChaveAtivaEmOutraPessoaOuJaCadastradaERecusada()
+        api.Permitir("FIPIXPGTO")
+        api.Executar("INSERT INTO Pessoas (Cod_pes, Nome_pes, Cpf_pes) VALUES (26010, 'Pix 26010', '26010000001'), (26011, 'Pix 26011', '26011000001')")
+        api.Executar("INSERT INTO PessoaChavePix (CodPes_pespix, TipoChave_pespix, Chave_pespix, AtInat_pespix, Padrao_pespix) VALUES (26010, 2, 'a26010@exemplo.com', 0, 0), (26011, 2, 'b26011@exemplo.com', 1, 0)")
+        Dim cadastrar = Function(cpf As String, chave As String)
+                            Dim resposta = Enviar("Cadastrar", "{""cpfCnpj"":""" & cpf & """,""chavePix"":""" & chave & """,""tipoChavePix"":2,""chavePixPadrao"":0,""ativoInativo"":1}")
+                            Return $"{CInt(resposta.StatusCode)} {resposta.Content.ReadAsStringAsync().Result}"
+                        End Function
+
+        Assert.Matches("^400 .*a26010@exemplo.com j. est. ativa para a pessoa 26010\.", cadastrar("26011000001", "a26010@exemplo.com"))
+        Assert.Matches("^400 .*b26011@exemplo.com j. est. cadastrada para esse CPF/CNPJ", cadastrar("26011000001", "b26011@exemplo.com"))
+        Assert.Matches("^200 .*CPF/CNPJ n.o foi encontrado", cadastrar("26019000001", "c26019@exemplo.com"))
+        Assert.Equal(2, CInt(api.Executar("SELECT COUNT(*) FROM PessoaChavePix WHERE Chave_pespix LIKE '%2601_@exemplo.com'")))
+    End Sub
+
     Private Function Enviar(rota As String, json As String) As HttpResponseMessage
         Return api.Cliente.PostAsync("api/v1/ChavePix/Pessoas/" & rota, New StringContent(json, Text.Encoding.UTF8, "application/json")).Result
     End Function
