@@ -66,7 +66,7 @@ Public Class ChavePixTests
 
     ''' <summary>
     ''' Each key type is checked by its format before it is stored: a phone of digits only, an e-mail with user and domain,
-    ''' a CPF or CNPJ (mask allowed) whose check digits agree and a random key of at most 36 characters; a refused key is
+    ''' a CPF or CNPJ (mask allowed) whose check digits agree, not one digit repeated, and a random key of at most 36 characters; a refused key is
     ''' answered with its type's message and not stored.
     ''' </summary>
     <Fact>
@@ -81,6 +81,7 @@ Public Class ChavePixTests
         Assert.Matches("^400 .*Verifique se o CELULAR", cadastrar(1, "1199999abcd"))
         Assert.Matches("^400 .*Verifique se o EMAIL", cadastrar(2, "pix26000.exemplo.com"))
         Assert.Matches("^400 .*Verifique o CPF/CNPJ", cadastrar(3, "529.982.247-24"))
+        Assert.Matches("^400 .*Verifique o CPF/CNPJ", cadastrar(3, "111.111.111-11"))
         Assert.Matches("^400 .*Verifique o CPF/CNPJ", cadastrar(3, "11.222.333/0001-80"))
         Assert.Matches("^400 .*Verifique se a CHAVE ALEAT", cadastrar(4, New String("a"c, 37)))
         Assert.StartsWith("201", cadastrar(3, "529.982.247-25"))
