@@ -74,25 +74,31 @@ Public Class IntegracaoSPCTests
     End Sub
 
     ''' <summary>
-    ''' On the first remittance, the per-company SPC Boa Vista configurations of the old layout become one configuration listing
-    ''' their companies, with one operator for each requester and access code pair, and the old rows are deleted.
+    ''' On the first remittance, the per-company configurations of the old layout become one configuration per bureau listing
+    ''' their companies, with one operator for each requester and access code pair (SPC Boa Vista) or operator name (SPC
+    ''' Brasil), and the old rows are deleted.
     ''' </summary>
     <Fact>
-    Public Sub RemessaSPCPassaConfiguracoesAntigasParaUmaSoComOperadoresPorSolicitante()
+    Public Sub RemessaSPCPassaConfiguracoesAntigasParaUmaPorIntegradoraComSeusOperadores()
         api.Executar("INSERT INTO Empresas (Codigo_emp, Desc_emp) VALUES (26020, 'SPC 26020')")
-        api.Executar("INSERT INTO Integracao (Num_int, Nome_int, Ativo_int) VALUES (26020, 'SPCBoaVista', 1)")
-        Dim antiga = Function(empresa As Integer, codAcesso As Integer) $"(26020, '{empresa}', '{{""IdEmpresa"":{empresa},""Ip"":""127.0.0.1"",""Porta"":1,""Solicitante"":""S26"",""CodAcesso"":""{codAcesso}""}}', 1)"
-        api.Executar($"INSERT INTO IntegracaoConfig (NumInt_intc, Configuracao_intc, Valor_intc, Ativo_intc) VALUES {antiga(26020, 1)}, {antiga(26021, 1)}, {antiga(26022, 2)}")
+        api.Executar("INSERT INTO Integracao (Num_int, Nome_int, Ativo_int) VALUES (26020, 'SPCBoaVista', 1), (26023, 'SPCBrasil', 1)")
+        Dim boaVista = Function(empresa As Integer, codAcesso As Integer) $"(26020, '{empresa}', '{{""IdEmpresa"":{empresa},""Ip"":""127.0.0.1"",""Porta"":1,""Solicitante"":""S26"",""CodAcesso"":""{codAcesso}""}}', 1)"
+        Dim brasil = Function(empresa As Integer) $"(26023, '{empresa}', '{{""IdEmpresa"":{empresa},""URL"":""http://127.0.0.1"",""Operador"":""O26""}}', 1)"
+        api.Executar($"INSERT INTO IntegracaoConfig (NumInt_intc, Configuracao_intc, Valor_intc, Ativo_intc) VALUES {boaVista(26020, 1)}, {boaVista(26021, 1)}, {boaVista(26022, 2)}, {brasil(26023)}, {brasil(26024)}")
         api.Executar("INSERT INTO Pessoas (Cod_pes, Nome_pes, Tipo_pes, Cpf_pes) VALUES (26020, 'Titular 26020', 0, '86288366757')")
 
         api.Postar("IntegracaoSPC/EnviarRemessaSPC", "{""acao"":""I"",""usuario_logado"":""API"",""listaparcelastitular_selecionadas"":[" &
             "{""Empresa"":26020,""Obra"":""S2602"",""NumVen"":26020,""TipoPar"":""P"",""numParc"":1,""NumParcGer"":1,""ValParc"":1000,""CodPes"":26020,""DataVenc"":""2024-01-10""}]}")
 
-        Assert.Equal(0, CInt(api.Executar("SELECT COUNT(*) FROM IntegracaoConfig WHERE Configuracao_intc IN ('26020', '26021', '26022')")))
-        Dim configuracao = JObject.Parse(CStr(api.Executar("SELECT Valor_intc FROM IntegracaoConfig WHERE Configuracao_intc = 'CFG-NEGATIVACAO' AND Valor_intc LIKE '%26022%'")))
-        Assert.Equal({26020, 26021, 26022}, configuracao("Empresas").Select(Function(e) CInt(e("Id"))).OrderBy(Function(e) e))
-        Dim operadores = configuracao("Operadores").Select(Function(o) JObject.Parse(CStr(api.Executar($"SELECT Valor_intc FROM IntegracaoConfig WHERE Num_intc = {o} AND Configuracao_intc = 'CFG-NEGATIVACAO-OP'"))))
-        Assert.Equal({"S26 1", "S26 2"}, operadores.Select(Function(o) $"{o("Operador")} {o("CodAcesso")}").OrderBy(Function(o) o))
+        Assert.Equal(0, CInt(api.Executar("SELECT COUNT(*) FROM IntegracaoConfig WHERE Configuracao_intc LIKE '2602_'")))
+        Dim migrada = Function(empresa As Integer)
+                          Dim configuracao = JObject.Parse(CStr(api.Executar($"SELECT Valor_intc FROM IntegracaoConfig WHERE Configuracao_intc = 'CFG-NEGATIVACAO' AND Valor_intc LIKE '%{empresa}%'")))
+                          Dim operadores = configuracao("Operadores").Select(Function(o) JObject.Parse(CStr(api.Executar($"SELECT Valor_intc FROM IntegracaoConfig WHERE Num_intc = {o} AND Configuracao_intc = 'CFG-NEGATIVACAO-OP'"))))
+                          Return $"{configuracao("Integradora")}: {String.Join(" ", configuracao("Empresas").Select(Function(e) CInt(e("Id"))).OrderBy(Function(e) e))}: " &
+                              String.Join(", ", operadores.Select(Function(o) $"{o("Operador")} {o("CodAcesso")}").OrderBy(Function(o) o))
+                      End Function
+        Assert.Equal("1: 26020 26021 26022: S26 1, S26 2", migrada(26022))
+        Assert.Equal("0: 26023 26024: O26 ", migrada(26024))
     End Sub
 
     Private Function Linhas(rota As String, json As String) As IEnumerable(Of JToken)
