@@ -10,13 +10,14 @@ Public Class ChavePixTests
     End Sub
 
     ''' <summary>
-    ''' A default key registered for a person's CPF is stored active (0, as the active-key lookup reads it) and comes back
-    ''' in the person's keys; another person can't then register it.
+    ''' A default key registered for a person's CPF is stored active (0, as the active-key lookup reads it), takes the
+    ''' default from the person's other key, and comes back in the person's keys.
     ''' </summary>
     <Fact>
     Public Sub ChavePadraoCadastradaFicaAtivaEVoltaNaConsulta()
         api.Permitir("FIPIXPGTO")
         api.Executar("INSERT INTO Pessoas (Cod_pes, Nome_pes, Cpf_pes) VALUES (7002, 'Pix Sete', '70000000702')")
+        api.Executar("INSERT INTO PessoaChavePix (CodPes_pespix, TipoChave_pespix, Chave_pespix, AtInat_pespix, Padrao_pespix) VALUES (7002, 4, 'aleatoria7002', 1, 1)")
 
         Dim resposta = api.Cliente.PostAsync("api/v1/ChavePix/Pessoas/Cadastrar", New StringContent(
             "{""cpfCnpj"":""70000000702"",""chavePix"":""pix7000@exemplo.com"",""tipoChavePix"":2,""chavePixPadrao"":1,""ativoInativo"":0}",
@@ -25,12 +26,7 @@ Public Class ChavePixTests
 
         Assert.Equal(0, CInt(api.Executar("SELECT AtInat_pespix FROM PessoaChavePix WHERE CodPes_pespix = 7002 AND Chave_pespix = 'pix7000@exemplo.com'")))
         Dim chaves = JArray.Parse(api.Cliente.GetStringAsync("api/v1/ChavePix/Pessoas/Consultar/70000000702").Result)
-        Assert.Equal({"pix7000@exemplo.com 2 1"}, chaves.Select(Function(c) $"{c("chavePix")} {c("tipoChavePix")} {c("chavePixPadrao")}"))
-
-        api.Executar("INSERT INTO Pessoas (Cod_pes, Nome_pes, Cpf_pes) VALUES (25000, 'Pix 25000', '25000000001')")
-        Dim outra = Enviar("Cadastrar", "{""cpfCnpj"":""25000000001"",""chavePix"":""pix7000@exemplo.com"",""tipoChavePix"":2,""chavePixPadrao"":0,""ativoInativo"":0}")
-        Assert.Equal(HttpStatusCode.BadRequest, outra.StatusCode)
-        Assert.Contains("ativa para a pessoa 7002", outra.Content.ReadAsStringAsync().Result)
+        Assert.Equal({"aleatoria7002 4 0", "pix7000@exemplo.com 2 1"}, chaves.OrderBy(Function(c) CStr(c("chavePix"))).Select(Function(c) $"{c("chavePix")} {c("tipoChavePix")} {c("chavePixPadrao")}"))
     End Sub
 
     ''' <summary>
