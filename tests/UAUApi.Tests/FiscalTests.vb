@@ -64,4 +64,30 @@ Public Class FiscalTests
 
         Assert.Equal({"CAP12060A Material 12060 1"}, caps.Where(Function(c) CStr(c("Codigo")).StartsWith("CAP12060")).Select(Function(c) $"{c("Codigo")} {c("Descricao")} {c("Tipo")}"))
     End Sub
+
+    ''' <summary>
+    ''' Accounting entries whose sequence's credits differ from its debits are refused naming the sequence, and one whose
+    ''' account is not in the company's chart for the year is refused naming the account; nothing is written.
+    ''' </summary>
+    <Fact>
+    Public Sub LancamentosComSequenciaDesbalanceadaOuContaForaDoPlanoSaoRecusados()
+        api.Permitir("CLIMPDADOS")
+        api.Executar("INSERT INTO Empresas (Codigo_emp, Desc_emp) VALUES (28000, 'Contabil 28000')")
+        api.Executar("INSERT INTO Obras (Empresa_obr, Cod_obr, Descr_obr) VALUES (28000, 'LF28', 'Sede')")
+        api.Executar("INSERT INTO ObrUsr (Emp_uo, Obr_uo, Usr_uo) VALUES (28000, 'LF28', '')")
+        api.Executar("INSERT INTO MascaraGeralEmpresa (Empresa_mge, Ano_mge, NumMsc_mge) VALUES (28000, 2024, 28000)")
+        api.Executar("INSERT INTO PlanoContas (NumMsc_plc, Ano_plc, Conta_plc, ResCnt_plc, Desc_plc) VALUES (28000, 2024, '1.1.28000', '0', 'Caixa'), (28000, 2024, '2.1.28000', '0', 'Fornecedores')")
+        Dim lancamento = Function(conta As String, acao As String, valor As String) $"<LancamentoFiscal><Empresa>28000</Empresa><Data>15/05/2024</Data><Valor>{valor}</Valor><Conta>{conta}</Conta>" &
+            $"<Acao>{acao}</Acao><Historico>Compra 28000</Historico><Obra>LF28</Obra><NumSequencia>3</NumSequencia><TipoLancamento>0</TipoLancamento><ContaContraPartida/><Doc/><NumCheque/><CategoriaMovimentacaoFinanceira/><IDLanc_LF/><OBS_LF/></LancamentoFiscal>"
+        Dim importar = Function(credito As String, valorCredito As String)
+                           Dim xml = "<Lancamentos xmlns=""http://www.erp.example"">" & lancamento("1.1.28000", "D", "150.25") & lancamento(credito, "C", valorCredito) & "</Lancamentos>"
+                           Dim log = api.Postar("Fiscal/ImportarLancamentosContabeis", Newtonsoft.Json.JsonConvert.SerializeObject(New With {.dadoslacamentos_xml = xml}))
+                           Dim campos = XDocument.Parse(CStr(JToken.Parse(log))).Root.Elements().ToDictionary(Function(e) e.Name.LocalName, Function(e) e.Value)
+                           Return campos("sucesso") & " " & campos("mensagem").Trim()
+                       End Function
+
+        Assert.Equal("false *** Somatório de Créditos - Débitos, inconsistentes na sequência de nº 3. ***", importar("2.1.28000", "150.00"))
+        Assert.StartsWith("false *** A conta 9.9.28000 não está cadastrada para o ano 2024 da empresa 28000. ***", importar("9.9.28000", "150.25"))
+        Assert.Equal(0, CInt(api.Executar("SELECT COUNT(*) FROM LancFiscal WHERE Empresa_lf = 28000")))
+    End Sub
 End Class
