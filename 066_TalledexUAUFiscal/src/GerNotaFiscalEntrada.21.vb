@@ -332,9 +332,9 @@ Partial Public Class GerNotaFiscalEntrada
 
     Public Function ExtrairValorEmHierarquiaNoXML(ByVal arquivoXML As String, tagRaiz As String, tagDesejada As String) As String
         ' The desired tag is searched lazily after the first "<tagRaiz>" written without
-        ' attributes, and the search is not limited to that element's closing tag. IgnoreCase lets
+        ' attributes, and not past that element's closing tag. IgnoreCase lets
         ' "cnpj" match "<CNPJ>". When nothing matches, Groups(1) is empty and "" is returned.
-        Dim expressao As String = "<{0}>(?:(?!<\\b)[\s\S])*?\s*<{1}>(.*?)<\/{1}>"
+        Dim expressao As String = "<{0}>(?:(?!<\/{0}>)[\s\S])*?\s*<{1}>(.*?)<\/{1}>"
 
         Dim match As Match = Regex.Match(arquivoXML, String.Format(expressao, tagRaiz, tagDesejada), RegexOptions.IgnoreCase)
 
@@ -342,7 +342,7 @@ Partial Public Class GerNotaFiscalEntrada
     End Function
 
     Public Function ExisteValorEmHierarquiaNoXML(ByVal arquivoXML As String, tagRaiz As String, tagDesejada As String) As Boolean
-        Dim expressao As String = "<{0}>(?:(?!<\\b)[\s\S])*?\s*<{1}>"
+        Dim expressao As String = "<{0}>(?:(?!<\/{0}>)[\s\S])*?\s*<{1}>"
 
         Return Regex.IsMatch(arquivoXML, String.Format(expressao, tagRaiz, tagDesejada), RegexOptions.IgnoreCase)
     End Function
@@ -371,7 +371,7 @@ Partial Public Class GerNotaFiscalEntrada
     End Function
 
     Private Function ExtrairCNPJCPF(ByVal arquivoXML As String, tagRaiz As String) As String
-        ' IIf evaluates both extractions. CNPJ wins whenever a cnpj tag is found after the root,
+        ' IIf evaluates both extractions. CNPJ wins whenever a cnpj tag is found inside the root,
         ' and otherwise cpf is returned, which may be "".
         Return IIf(ExisteValorEmHierarquiaNoXML(arquivoXML, tagRaiz, "cnpj"),
                    ExtrairValorEmHierarquiaNoXML(arquivoXML, tagRaiz, "cnpj"),
