@@ -98,4 +98,30 @@ Public Class EstruturaTests
         Assert.Equal("Alvenaria: 1 Bloco > 1.1 Pavimento", $"{contrato("DescricaoItemServico")}: " & String.Join(" > ", {contrato("Itens").Single(), contrato("Itens").Single()("Itens").Single()}.
             Select(Function(i) $"{i("SequenciaEstrutura")} {i("DescricaoItem")}")))
     End Sub
+
+    ''' <summary>
+    ''' A structure's item is refused under a break (type 1), under a sequence that is not there, on a sequence already taken
+    ''' and when the item is inactive, each with its reason, and only the header and the first item stay; a structure named with a quote is refused.
+    ''' </summary>
+    <Fact>
+    Public Sub ItemNaEstruturaRecusadoSobQuebraSemPaiRepetidoOuInativo()
+        api.Permitir("GECODGER")
+        api.Executar("INSERT INTO ItensDeEstrutura (Codigo_cger, Desc_cger, AtInat_cger) VALUES ('E28000', 'Quebra 28000', 0), ('E28001', 'Inativo 28001', 1)")
+        Dim codigo = JObject.Parse(api.Postar("Estrutura/InserirEstrutura", "{""descricao"":""Estrutura 28000""}")).Value(Of Integer)("codigoEstrutura")
+        Dim inserir = Function(sequencia As String, tipo As Integer, item As String)
+                          Dim resposta = api.Cliente.PostAsync("api/v1/Estrutura/InserirItemNaEstrutura", New StringContent("{""codigoEstrutura"":" & codigo &
+                              $",""sequencia"":""{sequencia}"",""tipoEstrutura"":{tipo},""codigoItem"":""{item}""}}", Text.Encoding.UTF8, "application/json")).Result
+                          Return $"{CInt(resposta.StatusCode)} {resposta.Content.ReadAsStringAsync().Result}"
+                      End Function
+
+        Assert.StartsWith("200", inserir("1", 1, "E28000"))
+        Assert.Contains("Não é permitido inserir níveis para uma quebra!", inserir("1.1", 0, "E28000"))
+        Assert.Contains("A sequência informada está incorreta.", inserir("2.1", 0, "E28000"))
+        Assert.Contains("Já existe estrutura cadastrada com a sequência <1>.", inserir("1", 0, "E28000"))
+        Assert.Contains("O item de estrutura está inativo.", inserir("2", 0, "E28001"))
+        Assert.Equal(2, CInt(api.Executar($"SELECT COUNT(*) FROM Estruturas WHERE CodEstru_Est = {codigo}")))
+        Dim aspas = api.Cliente.PostAsync("api/v1/Estrutura/InserirEstrutura", New StringContent("{""descricao"":""Estrutura 'X'""}", Text.Encoding.UTF8, "application/json")).Result
+        Assert.Equal(Net.HttpStatusCode.BadRequest, aspas.StatusCode)
+        Assert.Contains("A descrição da estrutura não deve conter os caracteres", aspas.Content.ReadAsStringAsync().Result)
+    End Sub
 End Class
