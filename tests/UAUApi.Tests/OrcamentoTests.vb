@@ -281,4 +281,34 @@ Public Class OrcamentoTests
         Assert.Contains("O usuário deve ser informado.", resposta.Content.ReadAsStringAsync().Result)
         Assert.Equal(7, CInt(api.Executar("SELECT Qdade_pla FROM Planilha WHERE Empresa_pla = 22820")))
     End Sub
+
+    ''' <summary>
+    ''' Services put in a budget in one request are all refused when one of them is: an item already in the budget (matched
+    ''' ignoring case) and a composition that is not registered each say why, and the valid service of the request is not kept.
+    ''' </summary>
+    <Fact>
+    Public Sub ServicosDoPedidoRecusadosJuntosPorItemRepetidoOuComposicaoInexistente()
+        api.Permitir("OBORCOBR")
+        For Each comando In {
+            "INSERT INTO Empresas (Codigo_emp, Desc_emp) VALUES (28100, 'Orcamento 28100')",
+            "INSERT INTO Obras (Empresa_obr, Cod_obr, Descr_obr, Status_obr) VALUES (28100, 'O2810', 'Torre', 0)",
+            "INSERT INTO Orcamento (Empresa_orc, Obra_orc, Cod_orc, Desc_orc) VALUES (28100, 'O2810', 1, 'Torre')",
+            "INSERT INTO Planilha (Empresa_pla, Obra_pla, NumOrca_pla, Serv_pla, Item_pla, Qdade_pla) VALUES (28100, 'O2810', 1, '-1', '1.A', 0)",
+            "INSERT INTO Composicoes (Cod_comp, Descr_comp, Unid_comp, Prod_comp, Custo_comp, CivilPes_comp, AtInat_comp) VALUES ('C28100', 'Reboco', 'm2', 1, 'D', 0, 0)",
+            "INSERT INTO InsumosGeral (Cod_ins, Descr_ins, Unid_ins, Preco_ins, Tipo_ins, Encargo_ins, AtInat_ins) VALUES ('I28100', 'Areia', 'm3', 2, 3, 0, 0)",
+            "INSERT INTO UnidInsumoGeral (CodIns_UnIns, CodUn_UnIns, Padrao_UnIns) VALUES ('I28100', 'm3', 1)",
+            "INSERT INTO CompInsGeral (Comp_cins, Ins_cins, Coef_cins, Tins_cins) VALUES ('C28100', 'I28100', 3, 0)"}
+            api.Executar(comando)
+        Next
+        Dim servico = Function(item As String, codigo As String) New With {.empresa = 28100, .obra = "O2810", .numOrcamento = 1, .item = item, .servico = codigo, .quantidade = 5}
+
+        Dim resposta = api.Cliente.PostAsync("api/v1/Orcamento/InserirServicoOrcamento", New StringContent(JsonConvert.SerializeObject(New With {
+            .ServicosOrcamento = {servico("02", "C28100"), servico("1.a", "C28100"), servico("03", "C28199")}}), Text.Encoding.UTF8, "application/json")).Result
+
+        Dim texto = resposta.Content.ReadAsStringAsync().Result
+        Assert.True(resposta.StatusCode = Net.HttpStatusCode.BadRequest, texto)
+        Assert.Contains("A itemização 1.A informada já existe no orçamento", texto)
+        Assert.Contains("A composição C28199 não foi encontrada pelo código de serviço informado.", texto)
+        Assert.Equal(0, CInt(api.Executar("SELECT COUNT(*) FROM Planilha WHERE Empresa_pla = 28100 AND Serv_pla = 'C28100'")))
+    End Sub
 End Class
