@@ -58,4 +58,23 @@ Public Class InsumosGeralTests
         Assert.Equal({12.5, 21.75}, valores("CAST(Preco_ins AS FLOAT)").Select(Function(v) CDbl(v)))
         Assert.Equal({Date.Today, Date.Today}, valores("DataAlt_ins").Select(Function(v) CDate(v)))
     End Sub
+
+    ''' <summary>
+    ''' A batch update keeps the valid supplies and names the one whose code is not registered, which is not created; the price
+    ''' sent is rounded to the decimal places of the general setting WPreUnitCasasDec (4).
+    ''' </summary>
+    <Fact>
+    Public Sub InsumoInexistenteDoLoteERecusadoEOPrecoArredondadoNasCasasConfiguradas()
+        api.Permitir("OBINSGER")
+        api.Executar("INSERT INTO ConfigGerais (Item_cfg, Configuracao_cfg, Valor_cfg) SELECT 'ConfGeral', 'WPreUnitCasasDec', '4' WHERE NOT EXISTS (SELECT 1 FROM ConfigGerais WHERE Item_cfg = 'ConfGeral' AND Configuracao_cfg = 'WPreUnitCasasDec')")
+        api.Executar("INSERT INTO InsumosGeral (Cod_ins, Descr_ins, Unid_ins, Preco_ins) VALUES ('I28400', 'Cimento 28400', 'SC', 10)")
+
+        Dim resposta = api.Cliente.PostAsync("api/v1/InsumosGeral/AtualizarInsumosGeral", New StringContent("{""listaInsumosAtualizar"":[{""codigo"":""I28400"",""preco"":""31.23456""}," &
+            "{""codigo"":""I28499"",""preco"":""5""}]}", Text.Encoding.UTF8, "application/json")).Result
+
+        Dim texto = resposta.Content.ReadAsStringAsync().Result
+        Assert.Contains("O código 'I28499' não existe no cadastro de insumos.", texto)
+        Assert.Equal(31.2346, CDbl(api.Executar("SELECT CAST(Preco_ins AS FLOAT) FROM InsumosGeral WHERE Cod_ins = 'I28400'")))
+        Assert.Equal(0, CInt(api.Executar("SELECT COUNT(*) FROM InsumosGeral WHERE Cod_ins = 'I28499'")))
+    End Sub
 End Class

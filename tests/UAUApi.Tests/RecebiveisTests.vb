@@ -78,4 +78,26 @@ Public Class RecebiveisTests
         Assert.Equal("19500 Banco 19500 Conta 19500 1950 Registrada 19500 pix19500@chave", lista(19500))
         Assert.Equal("19500 Banco 19500 Conta 19500 1950 Registrada 19500 pix19500@chave|19501 Banco 19500 Conta 19500 1950  ", lista(0))
     End Sub
+
+    ''' <summary>
+    ''' An instalment's preferred means of receipt is not changed to an inactive means, nor for an instalment not in the
+    ''' receivables: each is refused with its reason and the instalment keeps its means.
+    ''' </summary>
+    <Fact>
+    Public Sub MeioPreferencialInativoOuParcelaInexistenteSaoRecusados()
+        api.Executar("INSERT INTO MeiosDeRecebimento (Descricao_Mdr, AtInat_Mdr) VALUES ('Deposito 28300', 0), ('Cheque 28300', 1)")
+        Dim meio = Function(descricao As String) CInt(api.Executar($"SELECT Num_Mdr FROM MeiosDeRecebimento WHERE Descricao_Mdr = '{descricao}'"))
+        api.Executar("INSERT INTO ContasReceber (Empresa_prc, Obra_Prc, NumVend_prc, NumParc_Prc, Tipo_Prc, NumParcGer_Prc, Valor_Prc, NumMdrPreferencial_prc) " &
+            $"VALUES (28300, 'R2830', 1, 1, 'P', 1, 500, {meio("Deposito 28300")})")
+        Dim alterar = Function(parcela As Integer, novo As Integer)
+                          Dim resposta = api.Cliente.PostAsync("api/v1/Recebiveis/AlterarMeioPreferencialDeRecebimentoDaParcela", New StringContent("{""Empresa"":28300,""Obra"":""R2830"",""Venda"":1," &
+                              $"""NumeroParcela"":{parcela},""TipoParcela"":""P"",""NumeroParcelaGeral"":{parcela},""MeioPreferencialRecebimento"":{novo}}}", Text.Encoding.UTF8, "application/json")).Result
+                          Assert.Equal(Net.HttpStatusCode.BadRequest, resposta.StatusCode)
+                          Return resposta.Content.ReadAsStringAsync().Result
+                      End Function
+
+        Assert.Contains("O meio de preferencial de recebimento informado não está ativo ou não existe.", alterar(1, meio("Cheque 28300")))
+        Assert.Contains("Não existe parcela em contas a receber com os parâmetros informados.", alterar(2, meio("Deposito 28300")))
+        Assert.Equal(meio("Deposito 28300"), CInt(api.Executar("SELECT NumMdrPreferencial_prc FROM ContasReceber WHERE Empresa_prc = 28300")))
+    End Sub
 End Class
