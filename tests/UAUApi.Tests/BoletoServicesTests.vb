@@ -186,4 +186,27 @@ Public Class BoletoServicesTests
         End Try
         Assert.Equal("""Ana 21032""", nome(2))
     End Sub
+
+    ''' <summary>
+    ''' A booklet is refused when a slip lacks the free field its bar code is built from, and when no slip has the keys
+    ''' given: each answer says why.
+    ''' </summary>
+    <Fact>
+    Public Sub CarneRecusadoSemCampoLivreOuSemBoleto()
+        api.Executar("INSERT INTO Empresas (Codigo_emp, Desc_emp, CGC_emp, TipoInsc_emp) VALUES (28600, 'Carne 28600', '28600000000100', 1)")
+        api.Executar("INSERT INTO Pessoas (Cod_pes, Nome_pes, Tipo_pes, Cpf_pes) VALUES (28600, 'Ivo', 0, '28600000001')")
+        api.Executar("INSERT INTO Bancos (Numero_banco, Nome_banco) VALUES (28600, 'Banco 28600')")
+        api.Executar("INSERT INTO Boleto (SeuNum_Bol, Banco_Bol, ClienteVen_Bol, Empresa_bol, DataGera_bol, DataEmis_Bol, DataVenc_bol, ValDoc_Bol, ValCobrado_bol, ValDesconto_bol, ValDeducao_Bol, ValMoraMulta_Bol, ValAcrescimo_Bol, CampoLivre_Bol, NossoNum_Bol, InstrucaoImp_Bol) " &
+                     "VALUES (28600, 28600, 28600, 28600, '2024-01-05', '2024-01-05', '2024-02-10', 100.5, 0, 0, 0, 0, 0, '', '14/028600', '')")
+        api.Executar("INSERT INTO RecebAuto (SeuNum_Rea, Banco_Rea, Empresa_rea, ObraPrc_Rea, NumVendPrc_Rea) VALUES (28600, 28600, 28600, 'OB286', 1)")
+        Dim carne = Function(seuNumero As Integer)
+                        Dim resposta = api.Cliente.PostAsync("api/v1/BoletoServices/GerarPDFCarne", New StringContent("{""filtroChavesBoleto"": [{""banco"": 28600, ""seuNumero"": " & seuNumero &
+                            "}], ""CarneTresBoletosPaginaNaVertical"": true, ""CarneDoisBoletosPaginaNaHorizontal"": false}", Text.Encoding.UTF8, "application/json")).Result
+                        Assert.Equal(Net.HttpStatusCode.BadRequest, resposta.StatusCode)
+                        Return resposta.Content.ReadAsStringAsync().Result
+                    End Function
+
+        Assert.Contains("Eles não possuem os campos Nosso Nº Banco ou Campo livre", carne(28600))
+        Assert.Contains("Nenhum boleto encontrado com os dados informados.", carne(28699))
+    End Sub
 End Class
