@@ -311,4 +311,32 @@ Public Class OrcamentoTests
         Assert.Contains("A composição C28199 não foi encontrada pelo código de serviço informado.", texto)
         Assert.Equal(0, CInt(api.Executar("SELECT COUNT(*) FROM Planilha WHERE Empresa_pla = 28100 AND Serv_pla = 'C28100'")))
     End Sub
+
+    ''' <summary>
+    ''' A budget service's schedule is refused past the service's quantity (summed over its other months), in a closed month,
+    ''' and, altered, for a month it has no distribution in: each answer says why and only the first month stays.
+    ''' </summary>
+    <Fact>
+    Public Sub CronogramaRecusadoAlemDaQuantidadeEmMesFechadoOuSemDistribuicao()
+        api.Permitir("OBORCOBR")
+        For Each comando In {
+            "INSERT INTO Empresas (Codigo_emp, Desc_emp) VALUES (28700, 'Cronograma 28700')",
+            "INSERT INTO Obras (Empresa_obr, Cod_obr, Descr_obr, Status_obr) VALUES (28700, 'O2870', 'Torre', 0)",
+            "INSERT INTO Orcamento (Empresa_orc, Obra_orc, Cod_orc, Desc_orc) VALUES (28700, 'O2870', 1, 'Torre')",
+            "INSERT INTO Planilha (Empresa_pla, Obra_pla, NumOrca_pla, Serv_pla, Item_pla, Qdade_pla, Descr_pla, Unid_pla) VALUES (28700, 'O2870', 1, 'S2870', '01', 10, 'Alvenaria', 'm2')",
+            "INSERT INTO Volta (Empresa_vo, Obra_vo, Mes_vo) VALUES (28700, 'O2870', '2024-03-01')"}
+            api.Executar(comando)
+        Next
+        Dim cronograma = Function(rota As String, periodo As String, quantidade As Integer)
+                             Dim resposta = api.Cliente.PostAsync("api/v1/Orcamento/" & rota, New StringContent("{""usuario"":""API"",""empresa"":28700,""obra"":""O2870"",""numOrcamento"":1,""item"":""01""," &
+                                 $"""servico"":""S2870"",""periodo"":""{periodo}"",""quantidade"":{quantidade}}}", Text.Encoding.UTF8, "application/json")).Result
+                             Return $"{CInt(resposta.StatusCode)} {resposta.Content.ReadAsStringAsync().Result}"
+                         End Function
+
+        Assert.StartsWith("200", cronograma("InserirPlanilhaCronograma", "2024-01-01", 6))
+        Assert.Contains("A quantidade distribuída no cronograma (11) ficará maior que a quantidade do serviço S2870 no item 01", cronograma("InserirPlanilhaCronograma", "2024-02-01", 5))
+        Assert.Contains("O mês: 03/2024 foi fechado.", cronograma("InserirPlanilhaCronograma", "2024-03-01", 1))
+        Assert.Contains("o orçamento ainda não possui distribuição no cronograma para o período informado", cronograma("AlterarPlanilhaCronograma", "2024-04-01", 1))
+        Assert.Equal("1 6", CStr(api.Executar("SELECT CAST(COUNT(*) AS VARCHAR(3)) + ' ' + CAST(CAST(SUM(Qtde_plm) AS INT) AS VARCHAR(10)) FROM PlanilhaCronograma WHERE Empresa_plm = 28700")))
+    End Sub
 End Class
