@@ -883,12 +883,12 @@ Public Class GerLancamentoFiscalImp
                     Dim datasDaEmpresaSeqDia = lancsDaEmpresaSeqDia.Select(Function(c) c.Data).Distinct.ToList
                     For Each dataSeqDia In datasDaEmpresaSeqDia
                         Dim ano As String = CStr(Date.Parse(dataSeqDia).Year)
-                        ' The year filter reads Data as dd/MM/yyyy, the form ConverterRecordSet
-                        ' writes: "15/03/2024".Substring(6) is "2024". Credits and debits of types
+                        ' The year filter parses Data as the line above does, in whichever form
+                        ' it was written ("15/03/2024" or "2024-03-15"). Credits and debits of types
                         ' 0 and 4 in the sequence and year must sum to the same amount. For
                         ' example, C 100 plus C 50 against D 150 gives 0 and passes.
-                        Dim somCre = Convert.ToDouble((lancamentos.Where(Function(c) c.Empresa = codEmpresa And (c.TipoLancamento = 0 Or c.TipoLancamento = 4) And c.NumSequencia = numSequencia And c.ACAO = LANCAMENTO_ACAO.C And c.Data.Substring(6) = ano)).Sum(Function(c) c.VALOR))
-                        Dim somDeb = Convert.ToDouble((lancamentos.Where(Function(c) c.Empresa = codEmpresa And (c.TipoLancamento = 0 Or c.TipoLancamento = 4) And c.NumSequencia = numSequencia And c.ACAO = LANCAMENTO_ACAO.D And c.Data.Substring(6) = ano)).Sum(Function(c) c.VALOR))
+                        Dim somCre = Convert.ToDouble((lancamentos.Where(Function(c) c.Empresa = codEmpresa And (c.TipoLancamento = 0 Or c.TipoLancamento = 4) And c.NumSequencia = numSequencia And c.ACAO = LANCAMENTO_ACAO.C And CStr(Date.Parse(c.Data).Year) = ano)).Sum(Function(c) c.VALOR))
+                        Dim somDeb = Convert.ToDouble((lancamentos.Where(Function(c) c.Empresa = codEmpresa And (c.TipoLancamento = 0 Or c.TipoLancamento = 4) And c.NumSequencia = numSequencia And c.ACAO = LANCAMENTO_ACAO.D And CStr(Date.Parse(c.Data).Year) = ano)).Sum(Function(c) c.VALOR))
                         ' Exit For stops at the first unbalanced date of a sequence, and the
                         ' remaining sequences are still checked.
                         If (somCre - somDeb) <> 0 Then

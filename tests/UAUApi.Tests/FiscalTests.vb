@@ -66,7 +66,8 @@ Public Class FiscalTests
     End Sub
 
     ''' <summary>
-    ''' Accounting entries whose sequence's credits differ from its debits are refused naming the sequence, and one whose
+    ''' Accounting entries whose sequence's credits differ from its debits are refused naming the sequence, the date written
+    ''' day first or year first, and one whose
     ''' account is not in the company's chart for the year is refused naming the account; nothing is written.
     ''' </summary>
     <Fact>
@@ -77,7 +78,8 @@ Public Class FiscalTests
         api.Executar("INSERT INTO ObrUsr (Emp_uo, Obr_uo, Usr_uo) VALUES (28000, 'LF28', '')")
         api.Executar("INSERT INTO MascaraGeralEmpresa (Empresa_mge, Ano_mge, NumMsc_mge) VALUES (28000, 2024, 28000)")
         api.Executar("INSERT INTO PlanoContas (NumMsc_plc, Ano_plc, Conta_plc, ResCnt_plc, Desc_plc) VALUES (28000, 2024, '1.1.28000', '0', 'Caixa'), (28000, 2024, '2.1.28000', '0', 'Fornecedores')")
-        Dim lancamento = Function(conta As String, acao As String, valor As String) $"<LancamentoFiscal><Empresa>28000</Empresa><Data>15/05/2024</Data><Valor>{valor}</Valor><Conta>{conta}</Conta>" &
+        Dim data = "15/05/2024"
+        Dim lancamento = Function(conta As String, acao As String, valor As String) $"<LancamentoFiscal><Empresa>28000</Empresa><Data>{data}</Data><Valor>{valor}</Valor><Conta>{conta}</Conta>" &
             $"<Acao>{acao}</Acao><Historico>Compra 28000</Historico><Obra>LF28</Obra><NumSequencia>3</NumSequencia><TipoLancamento>0</TipoLancamento><ContaContraPartida/><Doc/><NumCheque/><CategoriaMovimentacaoFinanceira/><IDLanc_LF/><OBS_LF/></LancamentoFiscal>"
         Dim importar = Function(credito As String, valorCredito As String)
                            Dim xml = "<Lancamentos xmlns=""http://www.erp.example"">" & lancamento("1.1.28000", "D", "150.25") & lancamento(credito, "C", valorCredito) & "</Lancamentos>"
@@ -86,7 +88,10 @@ Public Class FiscalTests
                            Return campos("sucesso") & " " & campos("mensagem").Trim()
                        End Function
 
-        Assert.Equal("false *** Somatório de Créditos - Débitos, inconsistentes na sequência de nº 3. ***", importar("2.1.28000", "150.00"))
+        Dim desbalanceada = "false *** Somatório de Créditos - Débitos, inconsistentes na sequência de nº 3. ***"
+        Assert.Equal(desbalanceada, importar("2.1.28000", "150.00"))
+        data = "2024-05-15"
+        Assert.Equal(desbalanceada, importar("2.1.28000", "150.00"))
         Assert.StartsWith("false *** A conta 9.9.28000 não está cadastrada para o ano 2024 da empresa 28000. ***", importar("9.9.28000", "150.25"))
         Assert.Equal(0, CInt(api.Executar("SELECT COUNT(*) FROM LancFiscal WHERE Empresa_lf = 28000")))
     End Sub
