@@ -339,4 +339,41 @@ Public Class OrcamentoTests
         Assert.Contains("o orçamento ainda não possui distribuição no cronograma para o período informado", cronograma("AlterarPlanilhaCronograma", "2024-04-01", 1))
         Assert.Equal("1 6", CStr(api.Executar("SELECT CAST(COUNT(*) AS VARCHAR(3)) + ' ' + CAST(CAST(SUM(Qtde_plm) AS INT) AS VARCHAR(10)) FROM PlanilhaCronograma WHERE Empresa_plm = 28700")))
     End Sub
+
+    ''' <summary>
+    ''' Inputs put in a budget's composition in one request are refused together when one is already in it or is made a
+    ''' charge (encargo) while not labour or transport; altering an input the composition lacks, or one of an approved budget,
+    ''' is refused too: each answer says why and the composition keeps its one input.
+    ''' </summary>
+    <Fact>
+    Public Sub InsumosDaComposicaoRecusadosRepetidoEncargoDeMaterialAusenteOuOrcamentoAprovado()
+        api.Permitir("OBORCOBR")
+        For Each comando In {
+            "INSERT INTO Empresas (Codigo_emp, Desc_emp) VALUES (28800, 'Insumos 28800')",
+            "INSERT INTO Obras (Empresa_obr, Cod_obr, Descr_obr, Status_obr) VALUES (28800, 'O2880', 'Torre', 0)",
+            "INSERT INTO Orcamento (Empresa_orc, Obra_orc, Cod_orc, Desc_orc) VALUES (28800, 'O2880', 1, 'Torre'), (28800, 'O2880', 2, 'Aprovado')",
+            "INSERT INTO OrcamentoAprov (Empresa_OrcAp, Obra_OrcAp, CodOrc_OrcAp) VALUES (28800, 'O2880', 2)",
+            "INSERT INTO Composicoes (Cod_comp, Descr_comp, Unid_comp, Prod_comp, Custo_comp, CivilPes_comp, AtInat_comp) VALUES ('C28800', 'Alvenaria', 'm2', 1, 'D', 0, 0)",
+            "INSERT INTO InsumosGeral (Cod_ins, Descr_ins, Unid_ins, Preco_ins, Tipo_ins, Encargo_ins, AtInat_ins) VALUES ('I28800', 'Tijolo', 'un', 0.5, 3, 0, 0), ('I28801', 'Areia', 'm3', 2, 3, 0, 0), ('I28802', 'Cal', 'kg', 1, 3, 0, 0)",
+            "INSERT INTO UnidInsumoGeral (CodIns_UnIns, CodUn_UnIns, Padrao_UnIns) VALUES ('I28800', 'un', 1), ('I28801', 'm3', 1), ('I28802', 'kg', 1)",
+            "INSERT INTO Planilha (Empresa_pla, Obra_pla, NumOrca_pla, Serv_pla, Item_pla, Qdade_pla) VALUES (28800, 'O2880', 1, 'C28800', '01', 10), (28800, 'O2880', 2, 'C28800', '01', 10)",
+            "INSERT INTO CInsOrca (Empresa_cio, Obra_cio, NumOrca_cio, Comp_cio, Ins_cio, Coef_cio, Preco_cio, Tipo_cio, Encargo_cio) VALUES (28800, 'O2880', 1, 'C28800', 'I28800', 25, 0.5, 3, 0), (28800, 'O2880', 2, 'C28800', 'I28800', 25, 0.5, 3, 0)"}
+            api.Executar(comando)
+        Next
+        Dim insumo = Function(orcamento As Integer, codigo As String, encargo As Integer) New With {.empresa = 28800, .obra = "O2880", .orcamento = orcamento, .composicao = "C28800",
+            .insumo = codigo, .usuario = "API", .quantidade = 3, .tipoInsumo = 3, .encargo = encargo}
+        Dim enviar = Function(rota As String, corpo As Object)
+                         Dim resposta = api.Cliente.PostAsync("api/v1/Orcamento/" & rota, New StringContent(JsonConvert.SerializeObject(corpo), Text.Encoding.UTF8, "application/json")).Result
+                         Dim texto = resposta.Content.ReadAsStringAsync().Result
+                         Assert.True(resposta.StatusCode = Net.HttpStatusCode.BadRequest, texto)
+                         Return texto
+                     End Function
+
+        Dim inserir = enviar("InserirInsumoOrcamento", New With {.InsumosOrcamento = {insumo(1, "I28800", 0), insumo(1, "I28801", 1)}})
+        Assert.Contains("O insumo I28800 já existe na composição C28800 do orçamento 1.", inserir)
+        Assert.Contains("O insumo I28801 somente poderá ser definido como encargo se ele for do tipo Mão de Obra ou Transporte.", inserir)
+        Assert.Contains("O insumo I28802 não existe na composição C28800 do orçamento 1.", enviar("AlterarInsumoOrcamento", insumo(1, "I28802", 0)))
+        Assert.Contains("Alteração inválida. O orçamento: 2 está aprovado.", enviar("AlterarInsumoOrcamento", insumo(2, "I28800", 0)))
+        Assert.Equal(1, CInt(api.Executar("SELECT COUNT(*) FROM CInsOrca WHERE Empresa_cio = 28800 AND NumOrca_cio = 1")))
+    End Sub
 End Class
