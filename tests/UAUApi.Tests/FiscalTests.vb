@@ -67,11 +67,11 @@ Public Class FiscalTests
 
     ''' <summary>
     ''' Accounting entries whose sequence's credits differ from its debits are refused naming the sequence, the date written
-    ''' day first or year first, and one whose
-    ''' account is not in the company's chart for the year is refused naming the account; nothing is written.
+    ''' day first or year first, one whose account is not in the company's chart for the year is refused naming the account,
+    ''' and balanced ones in a month whose accounting is closed (closing type 4, a later month) are refused; nothing is written.
     ''' </summary>
     <Fact>
-    Public Sub LancamentosComSequenciaDesbalanceadaOuContaForaDoPlanoSaoRecusados()
+    Public Sub LancamentosDesbalanceadosForaDoPlanoOuEmMesFechadoSaoRecusados()
         api.Permitir("CLIMPDADOS")
         api.Executar("INSERT INTO Empresas (Codigo_emp, Desc_emp) VALUES (28000, 'Contabil 28000')")
         api.Executar("INSERT INTO Obras (Empresa_obr, Cod_obr, Descr_obr) VALUES (28000, 'LF28', 'Sede')")
@@ -93,6 +93,8 @@ Public Class FiscalTests
         data = "2024-05-15"
         Assert.Equal(desbalanceada, importar("2.1.28000", "150.00"))
         Assert.StartsWith("false *** A conta 9.9.28000 não está cadastrada para o ano 2024 da empresa 28000. ***", importar("9.9.28000", "150.25"))
+        api.Executar("INSERT INTO FechaFiscal (Empresa_Fef, Tipo_Fef, Data_Fef, Status_Fef, ContabilSocietario_fef, EncerramentoAtividade_fef) VALUES (28000, 4, '2024-06-01', 1, 0, 0)")
+        Assert.StartsWith("false Já foi feito o fechamento fiscal contábil 05/2024, ou algum mês posterior.", importar("2.1.28000", "150.25"))
         Assert.Equal(0, CInt(api.Executar("SELECT COUNT(*) FROM LancFiscal WHERE Empresa_lf = 28000")))
     End Sub
 End Class
