@@ -30,24 +30,26 @@ Public Class NotasFiscaisTests
     ''' <summary>
     ''' The recipient kept with an entry XML is the one of its own element: an NF-e to a person keeps the recipient's CPF, not the
     ''' carrier's CNPJ further on, and a CT-e keeps the CPF of its taker (toma3 1, the shipper), marked as matched (status 1) as its
-    ''' invoice is already entered. A third document whose key is not 44 digits is refused beside them: 206, partly done.
+    ''' invoice is already entered, and an NFS-e (a 50-digit key) its taker's CNPJ. A document whose key is not 44 digits is refused
+    ''' beside them: 206, partly done.
     ''' </summary>
     <Fact>
     Public Sub XmlsDeEntradaFicamComODocumentoDoProprioDestinatarioEChaveInvalidaERecusada()
-        Dim nfe = "28" & New String("0"c, 38) & "8001", cte = "28" & New String("0"c, 38) & "8002"
+        Dim nfe = "28" & New String("0"c, 38) & "8001", cte = "28" & New String("0"c, 38) & "8002", nfse = "28" & New String("0"c, 44) & "8003"
         api.Executar($"INSERT INTO NotasFiscaisEnt (Empresa_nfe, Num_nfe, ChaveNFe_nfe) VALUES (28000, 28000, '{cte}')")
         Dim corpo = Newtonsoft.Json.JsonConvert.SerializeObject({
             New With {.TipoXML = 0, .ArquivoXML = "<nfeProc><NFe><infNFe><dest><CPF>28000000001</CPF></dest><transp><transporta><CNPJ>28000000000199</CNPJ></transporta></transp>" &
                 $"</infNFe></NFe><protNFe><infProt><chNFe>{nfe}</chNFe></infProt></protNFe></nfeProc>"},
             New With {.TipoXML = 1, .ArquivoXML = "<cteProc><CTe><infCte><ide><toma3><toma>1</toma></toma3></ide><rem><CNPJ>28000000000288</CNPJ></rem><exped><CPF>28000000002</CPF></exped>" &
                 $"<dest><CNPJ>28000000000377</CNPJ></dest></infCte></CTe><protCTe><infProt><chCTe>{cte}</chCTe></infProt></protCTe></cteProc>"},
-            New With {.TipoXML = 0, .ArquivoXML = "<nfeProc><protNFe><infProt><chNFe>2800</chNFe></infProt></protNFe></nfeProc>"}})
+            New With {.TipoXML = 0, .ArquivoXML = "<nfeProc><protNFe><infProt><chNFe>2800</chNFe></infProt></protNFe></nfeProc>"},
+            New With {.TipoXML = 2, .ArquivoXML = $"<CompNfse><Nfse><ChaveAcessoNFSe>{nfse}</ChaveAcessoNFSe><DadosTomador><CNPJ>28000000000466</CNPJ></DadosTomador></Nfse></CompNfse>"}})
 
         Dim resposta = api.Cliente.PostAsync("api/v1/NotasFiscais/SalvarArquivoXMLnotafiscalEntrada", New StringContent(corpo, Encoding.UTF8, "application/json")).Result
 
         Assert.Equal(HttpStatusCode.PartialContent, resposta.StatusCode)
         Assert.Contains("documento fiscal número: 3 da lista pois, a chave NFe não foi encontrada ou é inválida", resposta.Content.ReadAsStringAsync().Result)
         Dim guardado = Function(chave As String) CStr(api.Executar($"SELECT CAST(TipoArquivo_nfe AS VARCHAR(3)) + ' ' + CNPJDestinatario_nfe + ' ' + CAST(Status_nfe AS VARCHAR(3)) FROM NotasFiscaisEntArquivosXML WHERE Chave_nfe = '{chave}'"))
-        Assert.Equal({"0 28000000001 0", "1 28000000002 1"}, {guardado(nfe), guardado(cte)})
+        Assert.Equal({"0 28000000001 0", "1 28000000002 1", "2 28000000000466 0"}, {guardado(nfe), guardado(cte), guardado(nfse)})
     End Sub
 End Class
