@@ -30,6 +30,30 @@ Public Class AnexoTests
         Assert.Equal(arquivo, api.Executar("SELECT Caminho_harq FROM HistoricoArquivoVinculado WHERE Identificador_harq = 'PESSOAS 7' AND Acao_harq = 0"))
     End Sub
 
+    ''' <summary>
+    ''' Each file of a request is checked on its own (070): one of an extension the attachments don't accept and an empty one
+    ''' are refused with their reasons and neither written nor linked, while the valid one beside them is.
+    ''' </summary>
+    <Fact>
+    Public Sub ArquivoDeExtensaoNaoAceitaOuVazioRecusadoEOValidoGravado()
+        Dim pasta = api.PastaDeAnexos()
+        api.Executar(VinculoPessoas)
+        api.Executar("INSERT INTO Pessoas (Cod_pes, Nome_pes) VALUES (27010, 'Rui')")
+        Dim item = Function(nome As String, extensao As String, conteudo As String) "{""ConteudoArquivo"":""" & Convert.ToBase64String(Encoding.UTF8.GetBytes(conteudo)) &
+            """,""Identificador"":""PESSOAS 27010"",""NomeArquivo"":""" & nome & """,""Extension"":""" & extensao & """,""Origem"":1}"
+
+        Dim resposta = api.Cliente.PostAsync("api/v1/Anexo/AnexarArquivosBase64Request", New StringContent("{""empresa"":1,""usuario"":""ROOT"",""lista_arquivos"":[" &
+            item("ok27010", "txt", "ok") & "," & item("prog27010", "exe", "MZ") & "," & item("vazio27010", "pdf", "") & "]}", Encoding.UTF8, "application/json")).Result
+
+        Assert.Equal(Net.HttpStatusCode.BadRequest, resposta.StatusCode)
+        Dim motivos = JObject.Parse(resposta.Content.ReadAsStringAsync().Result).Value(Of String)("Descricao")
+        Assert.Contains("A extensão do arquivo "".exe"" não pode ser vinculado ao registro", motivos)
+        Assert.Contains("O arquivo não foi carregado (ConteudoArquivo)", motivos)
+        Assert.Equal("/ok27010.txt", api.Executar("SELECT Caminho_arq FROM ArquivoVinculado WHERE Identificador_arq = 'PESSOAS 27010'"))
+        Assert.Equal(1, CInt(api.Executar("SELECT COUNT(*) FROM ArquivoVinculado WHERE Identificador_arq = 'PESSOAS 27010'")))
+        Assert.Equal({"ok27010.txt"}, Directory.GetFiles(pasta, "*27010*").Select(Function(f) Path.GetFileName(f)))
+    End Sub
+
     ''' <summary>Deleting the attachments of a key removes its linked files and answers how many were found and deleted.</summary>
     <Fact>
     Public Sub AnexosDaChaveExcluidos()
