@@ -52,4 +52,24 @@ Public Class NotasFiscaisTests
         Dim guardado = Function(chave As String) CStr(api.Executar($"SELECT CAST(TipoArquivo_nfe AS VARCHAR(3)) + ' ' + CNPJDestinatario_nfe + ' ' + CAST(Status_nfe AS VARCHAR(3)) FROM NotasFiscaisEntArquivosXML WHERE Chave_nfe = '{chave}'"))
         Assert.Equal({"0 28000000001 0", "1 28000000002 1", "2 28000000000466 0"}, {guardado(nfe), guardado(cte), guardado(nfse)})
     End Sub
+
+    ''' <summary>
+    ''' A key is checked for repeats within its own type: a CT-e XML whose key an NF-e XML already holds is kept too, its XML
+    ''' gzip-compressed, with status 1 as an entry invoice already carries that key.
+    ''' </summary>
+    <Fact>
+    Public Sub XmlDeOutroTipoComAMesmaChaveGuardadoCompactadoComOStatusDaNotaLancada()
+        Const chave = "52240112345678000195570010000270011000027001"
+        api.Executar($"INSERT INTO NotasFiscaisEntArquivosXML (TipoArquivo_nfe, Chave_nfe, Status_nfe) VALUES (0, '{chave}', 0)")
+        api.Executar($"INSERT INTO NotasFiscaisEnt (Empresa_nfe, Num_nfe, ChaveNFe_nfe) VALUES (27001, 27001, '{chave}')")
+        Dim xml = "<cteProc><CTe><infCte><dest><CNPJ>27001270001270</CNPJ></dest></infCte></CTe><protCTe><infProt><chCTe>" & chave & "</chCTe></infProt></protCTe></cteProc>"
+
+        api.Postar("NotasFiscais/SalvarArquivoXMLnotafiscalEntrada", "[{""TipoXML"":1,""ArquivoXML"":""" & xml & """}]")
+
+        Assert.Equal("1 27001270001270", api.Executar($"SELECT CAST(Status_nfe AS VARCHAR) + ' ' + CNPJDestinatario_nfe FROM NotasFiscaisEntArquivosXML WHERE Chave_nfe = '{chave}' AND TipoArquivo_nfe = 1"))
+        Dim gravado = CType(api.Executar($"SELECT ArquivoXML_nfe FROM NotasFiscaisEntArquivosXML WHERE Chave_nfe = '{chave}' AND TipoArquivo_nfe = 1"), Byte())
+        Using leitor As New IO.StreamReader(New IO.Compression.GZipStream(New IO.MemoryStream(gravado), IO.Compression.CompressionMode.Decompress))
+            Assert.Equal(xml, leitor.ReadToEnd())
+        End Using
+    End Sub
 End Class
