@@ -252,4 +252,36 @@ Public Class AnexoTests
         Assert.Equal(Net.HttpStatusCode.BadRequest, resposta.StatusCode)
         Assert.Contains("''PESSOAS 18040'' não existe", resposta.Content.ReadAsStringAsync().Result)
     End Sub
+
+    ''' <summary>
+    ''' A file to download that isn't found is left out of the zip; with none found there is no zip but a 404 naming the
+    ''' file looked for.
+    ''' </summary>
+    <Fact>
+    Public Sub ArquivoNaoEncontradoFicaForaDoZipESemNenhumNaoEncontrado()
+        Dim pasta = api.PastaDeAnexos()
+        Dim existe = Path.Combine(pasta, "c27030.txt"), falta = Path.Combine(pasta, "d27030.txt")
+        File.WriteAllText(existe, "laudo")
+        Dim baixar = Function(caminhos As String()) api.Cliente.PostAsync("api/v1/Anexo/BaixarArquivos", New StringContent("{""Arquivos"":[" &
+            String.Join(",", caminhos.Select(Function(c) "{""CaminhoCompleto"":""" & c & """,""Origem"":1}")) & "]}", Encoding.UTF8, "application/json")).Result
+
+        Dim zip = Encoding.ASCII.GetString(baixar({existe, falta}).Content.ReadAsByteArrayAsync().Result)
+        Assert.Contains("c27030.txt", zip)
+        Assert.DoesNotContain("d27030.txt", zip)
+        Dim nenhum = baixar({falta})
+        Assert.Equal(Net.HttpStatusCode.NotFound, nenhum.StatusCode)
+        Assert.Contains(falta, nenhum.Content.ReadAsStringAsync().Result)
+    End Sub
+
+    ''' <summary>Listing a folder of the attachments that isn't there is refused, naming where it looked.</summary>
+    <Fact>
+    Public Sub PastaInexistenteRecusadaNomeandoOndeBuscou()
+        Dim pasta = api.PastaDeAnexos()
+
+        Dim resposta = api.Cliente.PostAsync("api/v1/Anexo/ListarDiretorios", New StringContent("{""Caminho"":""falta27031"",""Origem"":1}", Encoding.UTF8, "application/json")).Result
+
+        Assert.Equal(Net.HttpStatusCode.BadRequest, resposta.StatusCode)
+        Assert.StartsWith($"Não foi possível realizar a busca das pastas em ""{Path.Combine(pasta, "falta27031")}""",
+            JObject.Parse(resposta.Content.ReadAsStringAsync().Result).Value(Of String)("Descricao"))
+    End Sub
 End Class
