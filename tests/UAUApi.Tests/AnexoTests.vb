@@ -284,4 +284,15 @@ Public Class AnexoTests
         Assert.StartsWith($"Não foi possível realizar a busca das pastas em ""{Path.Combine(pasta, "falta27031")}""",
             JObject.Parse(resposta.Content.ReadAsStringAsync().Result).Value(Of String)("Descricao"))
     End Sub
+
+    ''' <summary>A file for a key whose constant has no attachment link (AnexoChaveVinculo) is refused, naming the missing key, and not linked.</summary>
+    <Fact>
+    Public Sub ArquivoDeChaveSemVinculoDeAnexoRecusado()
+        Dim resposta = api.Cliente.PostAsync("api/v1/Anexo/AnexarArquivosBase64Request", New StringContent("{""empresa"":1,""usuario"":""ROOT"",""lista_arquivos"":[{""ConteudoArquivo"":""" &
+            Convert.ToBase64String(Encoding.UTF8.GetBytes("x")) & """,""Identificador"":""SEMVINCULO27040 1"",""NomeArquivo"":""s27040"",""Extension"":""txt"",""Origem"":1}]}", Encoding.UTF8, "application/json")).Result
+
+        Assert.Equal(Net.HttpStatusCode.InternalServerError, resposta.StatusCode)
+        Assert.StartsWith("Não foi localizado a chave de identificação deste anexo no uau.", JObject.Parse(resposta.Content.ReadAsStringAsync().Result).Value(Of String)("Mensagem"))
+        Assert.Equal(0, CInt(api.Executar("SELECT COUNT(*) FROM ArquivoVinculado WHERE Identificador_arq = 'SEMVINCULO27040 1'")))
+    End Sub
 End Class
