@@ -88,7 +88,7 @@ Public Class ApiFixture
         Return anexos
     End Function
 
-    Private Shared Function PortaLivre() As Integer
+    Friend Shared Function PortaLivre() As Integer
         Dim listener As New TcpListener(IPAddress.Loopback, 0)
         listener.Start()
         Dim porta = CType(listener.LocalEndpoint, IPEndPoint).Port
