@@ -1,6 +1,7 @@
 ' Tests of the SELECT that DynamicQuery (026) builds through the table class ConfigCadObrigatorio of 078:
 ' a where with several operators, a join and an aggregate, the columns a query names beside its expressions, an
-' IN over a subquery or a bit column's list, a LIKE on a numeric column, as text and parameters, and run on the stand-in.
+' IN over a subquery or a bit column's list, a LIKE on a numeric column, nested groups with TOP and ORDER BY, comparisons
+' with NULL, as text and parameters, and run on the stand-in; the rows copied to items, and a delete by the filters.
 Imports Talledex.UAU.DAL
 
 
@@ -147,4 +148,87 @@ Public Class DynamicQueryTests
         Assert.Equal(1, e.RowCount)
         Assert.Equal("Pessoas", e.Tabela_Obrig)
     End Sub
+
+    <Fact>
+    Public Sub NestedGroupsJoinedByOrStayInsideTheirParenthesesAndTopTakesTheFirstRowsInTheirOrder()
+        Dim e As New ConfigCadObrigatorio()
+        e.Where.Processo_Obrig.Value = 7
+        e.Query.AddConjunction(WhereParameter.Conj.AND_)
+        e.Query.OpenParenthesis()
+        e.Query.OpenParenthesis()
+        e.Where.DataAlt_Obrig.BetweenBeginValue = New DateTime(2024, 1, 1)
+        e.Where.DataAlt_Obrig.BetweenEndValue = New DateTime(2024, 1, 31)
+        e.Where.DataAlt_Obrig.Operator = WhereParameter.Operand.Between
+        e.Query.CloseParenthesis()
+        e.Query.AddConjunction(WhereParameter.Conj.OR_)
+        e.Query.OpenParenthesis()
+        e.Where.Anexos_Obrig.Value = 9
+        e.Query.CloseParenthesis()
+        e.Query.CloseParenthesis()
+        e.Query.AddOrderBy("Tabela_Obrig", WhereParameter.Dir.DESC)
+        e.Query.Top = 1
+
+        Assert.Equal("SELECT TOP 1 * FROM [ConfigCadObrigatorio] WHERE [Processo_Obrig] = @Processo_Obrig_w0 AND (([DataAlt_Obrig] BETWEEN @DataAlt_Obrig_w1 AND @DataAlt_Obrig_w2)" &
+                     " OR ([Anexos_Obrig] = @Anexos_Obrig_w3)) ORDER BY Tabela_Obrig DESC", e.Query.GenerateSQL())
+        Assert.True(e.Query.Load())
+        Assert.Equal(1, e.RowCount)
+        Assert.Equal("Pessoas", e.Tabela_Obrig)
+    End Sub
+
+    <Fact>
+    Public Sub ANullComparisonTestsForNullAndTheOrNullOperandsKeepTheRowsWithNoValue()
+        Dim tabelas = Function(montar As Action(Of ConfigCadObrigatorio))
+                          Dim c As New ConfigCadObrigatorio()
+                          c.Where.Processo_Obrig.Value = 7
+                          montar(c)
+                          c.Query.AddOrderBy("Tabela_Obrig")
+                          c.Query.Load()
+                          Return String.Join(",", c.GetToList(Of Linha)().Select(Function(l) l.Tabela_Obrig))
+                      End Function
+        Assert.Equal("Pessoas", tabelas(Sub(c) c.Where.Extensao_Obrig.Value = DBNull.Value))
+        Assert.Equal("Obras", tabelas(Sub(c)
+                                          c.Where.Extensao_Obrig.Value = Nothing
+                                          c.Where.Extensao_Obrig.Operator = WhereParameter.Operand.NotEqual
+                                      End Sub))
+        Assert.Equal("Pessoas", tabelas(Sub(c)
+                                            c.Where.Extensao_Obrig.Value = "pdf"
+                                            c.Where.Extensao_Obrig.Operator = WhereParameter.Operand.DifferentOrNull
+                                        End Sub))
+        Assert.Equal("Obras,Pessoas", tabelas(Sub(c)
+                                                  c.Where.Extensao_Obrig.Value = "pdf"
+                                                  c.Where.Extensao_Obrig.Operator = WhereParameter.Operand.IsNullOrEqual
+                                              End Sub))
+    End Sub
+
+    <Fact>
+    Public Sub RowsCopiedToItemsLeaveANullColumnAtItsDefaultAndConvertTheOthersToThePropertyType()
+        Dim e As New ConfigCadObrigatorio()
+        e.Where.Processo_Obrig.Value = 7
+        e.Query.AddOrderBy("Tabela_Obrig")
+        Assert.True(e.Query.Load())
+        Dim linhas As List(Of Linha) = e.GetToList(Of Linha)()
+        Assert.Equal({"Obras 7 pdf 3", "Pessoas 7  2"}, linhas.Select(Function(l) $"{l.Tabela_Obrig} {l.Processo_Obrig} {l.Extensao_Obrig} {l.Anexos_Obrig}").ToArray())
+        Assert.Null(linhas(1).Extensao_Obrig)
+        Assert.Equal(New DateTime(2024, 1, 1), linhas(0).DataAlt_Obrig)
+    End Sub
+
+    <Fact>
+    Public Sub DeleteFromQueryDeletesOnlyTheRowsTheFilterSelects()
+        _db.Execute("INSERT INTO ConfigCadObrigatorio VALUES (29001, 'Del', 'Apagar', 'doc', 'ana', '2024-01-01', 1)" &
+                    " INSERT INTO ConfigCadObrigatorio VALUES (29001, 'Fica', 'Fica', 'doc', 'ana', '2024-01-01', 2)")
+        Dim e As New ConfigCadObrigatorio()
+        e.Where.Processo_Obrig.Value = 29001
+        e.Where.Anexos_Obrig.Value = 1
+        Assert.Equal(1, e.Query.DeleteFromQuery())
+        Assert.Equal("Fica", _db.Scalar("SELECT Tabela_Obrig FROM ConfigCadObrigatorio WHERE Processo_Obrig = 29001"))
+    End Sub
+
+    ''' <summary>An item the rows are copied to, with other types than the columns'.</summary>
+    Public Class Linha
+        Public Property Processo_Obrig As Integer
+        Public Property Tabela_Obrig As String
+        Public Property Extensao_Obrig As String
+        Public Property Anexos_Obrig As Integer?
+        Public Property DataAlt_Obrig As DateTime
+    End Class
 End Class

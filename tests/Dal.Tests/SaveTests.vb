@@ -1,5 +1,6 @@
 ' Tests of BusinessEntity.Save (026) through the table class ConfigCadObrigatorio of 078 on the stand-in:
-' a new, a changed and a deleted row reach the table.
+' a new, a changed and a deleted row reach the table; a save failing midway writes nothing, and saves inside the
+' thread's TransactionMgr transaction go or stay with its rollback or commit.
 
 
 <Collection("SqlServerStandIn")>
@@ -51,6 +52,50 @@ Public Class SaveTests
         e.Save()
         Assert.Null(Descricao(24))
         Assert.Equal("Fica", Descricao(25))
+    End Sub
+
+    <Fact>
+    Public Sub ASaveThatFailsMidwayWritesNoneOfItsRowsAndLeavesNoTransactionOpen()
+        _db.Execute("INSERT INTO ConfigCadObrigatorio VALUES (29002, 'Save', 'Antes', 'doc', 'ana', '2024-01-01', 0)")
+        Dim e As New ConfigCadObrigatorio()
+        Assert.True(e.LoadByPrimaryKey(29002, "Save"))
+        e.Descricao_Obrig = "Depois"
+        e.AddNew()
+        e.Processo_Obrig = 29002
+        e.Tabela_Obrig = "Save"
+        e.Descricao_Obrig = "Repetida"
+        e.UsrAlt_Obrig = "ana"
+        e.DataAlt_Obrig = New DateTime(2024, 2, 1)
+        Assert.ThrowsAny(Of Exception)(Sub() e.Save())
+        Assert.Equal("Antes", Descricao(29002))
+        Assert.Equal(0, TransactionMgr.ThreadTransactionMgr().NestingCount)
+    End Sub
+
+    <Fact>
+    Public Sub SavesInsideAnOuterTransactionAreUndoneByItsRollbackAndKeptByItsCommit()
+        Dim gravar = Sub(processo As Short)
+                         Dim e As New ConfigCadObrigatorio()
+                         e.AddNew()
+                         e.Processo_Obrig = processo
+                         e.Tabela_Obrig = "Save"
+                         e.Descricao_Obrig = "Em transação"
+                         e.UsrAlt_Obrig = "ana"
+                         e.DataAlt_Obrig = New DateTime(2024, 3, 1)
+                         e.Save()
+                     End Sub
+        Dim tm As TransactionMgr = TransactionMgr.ThreadTransactionMgr()
+        tm.BeginTransaction()
+        gravar(29003)
+        gravar(29004)
+        Assert.Equal(1, tm.NestingCount)
+        tm.RollbackTransaction()
+        Assert.Null(Descricao(29003))
+        Assert.Null(Descricao(29004))
+
+        tm.BeginTransaction()
+        gravar(29005)
+        tm.CommitTransaction()
+        Assert.Equal("Em transação", Descricao(29005))
     End Sub
 End Class
 
