@@ -1,8 +1,12 @@
 // Tests of the table mapping of Talledex.UAU.Dal.Dapper (080) on the SQL Server stand-in, with the entity
-// classes of 074: insert then get with an explicit and with an identity key, and an update of one column.
+// classes of 074: insert then get with an explicit and with an identity key, and an update of one column; a composite
+// key, and items inserted as the interface of 057 that names their table.
+using System;
 using System.Data.SqlClient;
+using System.Linq;
 using Talledex.UAU.Dal.Dapper.Extensions;
 using Talledex.UAU.Dal.Entity.Models;
+using Talledex.UAU.Dal.Interfaces.Entity;
 using Xunit;
 
 namespace Backend.Tests
@@ -66,6 +70,38 @@ namespace Backend.Tests
                 Assert.Equal("Gás", c.Get<CategoriasDeMovFin>("03.02").Desc_cmf);
             }
         }
+
+        [Fact]
+        public void ACompositeKeyIsTheCallersAndGetAndDeleteMatchEveryKeyColumn()
+        {
+            using (var c = _db.Open())
+            {
+                c.Insert(new OcorrenciaAutomaticaParcela { NumOca_oap = 29001, TipoPar_oap = "E" });
+                c.Insert(new OcorrenciaAutomaticaParcela { NumOca_oap = 29001, TipoPar_oap = "S" });
+                Assert.Equal("S", c.Get<OcorrenciaAutomaticaParcela>(new { NumOca_oap = 29001, TipoPar_oap = "S" }).TipoPar_oap);
+                Assert.Throws<ArgumentException>(() => c.Get<OcorrenciaAutomaticaParcela>(new { NumOca_oap = 29001 }));
+                Assert.Equal(1, c.Delete(new OcorrenciaAutomaticaParcela { NumOca_oap = 29001, TipoPar_oap = "E" }));
+                Assert.Equal(new[] { "S" }, c.GetAll<OcorrenciaAutomaticaParcela>().Where(o => o.NumOca_oap == 29001).Select(o => o.TipoPar_oap));
+            }
+        }
+
+        [Fact]
+        public void ItemsInsertedAsTheirInterfaceGoToItsTableEachGettingItsIdentityAndNullsAreSkipped()
+        {
+            using (var c = _db.Open())
+            {
+                var itens = new IIntegracao[]
+                {
+                    new Integracao { Nome_int = "Banco 29001", UsrCad_int = "ana", DataCad_int = new DateTime(2024, 5, 1), Ativo_int = true },
+                    null,
+                    new Integracao { Nome_int = "Banco 29002", UsrCad_int = "ana", DataCad_int = new DateTime(2024, 5, 2) },
+                };
+                Assert.Equal(2, c.InsertBulk(itens));
+                Assert.Equal(itens[0].Num_int + 1, itens[2].Num_int);
+                var lida = c.Get<Integracao>(itens[2].Num_int);
+                Assert.Equal("Banco 29002 False ", lida.Nome_int + " " + lida.Ativo_int + " " + lida.DataAlt_int);
+            }
+        }
     }
 
     /// <summary>The tables of the data layer tests, created once on the stand-in.</summary>
@@ -79,9 +115,15 @@ namespace Backend.Tests
             using (var c = db.Open())
             using (var cmd = new SqlCommand(
                 "CREATE TABLE [CategoriasDeMovFin] ([Codigo_cmf] VARCHAR(20) NOT NULL PRIMARY KEY, [Desc_cmf] VARCHAR(60) NOT NULL, [AtInat_cmf] TINYINT NOT NULL, [Anexos_cmf] TINYINT NULL)\n" +
+                "CREATE TABLE [OcorrenciaAutomaticaParcela] ([NumOca_oap] INT NOT NULL, [TipoPar_oap] VARCHAR(3) NOT NULL, PRIMARY KEY ([NumOca_oap], [TipoPar_oap]))\n" +
+                "CREATE TABLE [Integracao] ([Num_int] INT IDENTITY(1,1) NOT NULL PRIMARY KEY, [Nome_int] VARCHAR(40) NULL, [Descr_int] VARCHAR(250) NULL, [UsrCad_int] VARCHAR(8) NULL,\n" +
+                "  [DataCad_int] DATETIME NULL, [UsrAlt_int] VARCHAR(8) NULL, [DataAlt_int] DATETIME NULL, [Ativo_int] BIT NULL)\n" +
                 "CREATE TABLE [ArquivoCategoria] ([Num_arc] INT IDENTITY(1,1) NOT NULL PRIMARY KEY, [Nome_arc] VARCHAR(60) NOT NULL, [NumGru_arc] INT NOT NULL)\n" +
-                "CREATE TABLE [Parcelas] ([Tipo_par] VARCHAR(2) NOT NULL PRIMARY KEY, [Descricao_par] VARCHAR(60) NULL, [AtInat_par] TINYINT NOT NULL)\n" +
-                "INSERT INTO Parcelas VALUES ('E', 'Entrada', 1)", c))
+                "CREATE TABLE [Parcelas] ([Tipo_par] VARCHAR(3) NOT NULL PRIMARY KEY, [Descricao_par] VARCHAR(60) NULL, [AtInat_par] TINYINT NOT NULL, [DataCad_par] DATETIME NULL,\n" +
+                "  [TipoPara_par] VARCHAR(3) NULL, [UsrCad_par] VARCHAR(8) NULL, [CategParc_par] TINYINT NULL, [ForaIRPF_par] BIT NULL, [DesconsiderarNoDescQuitacao_par] BIT NULL,\n" +
+                "  [DesconsiderarNoEnvioPorEmail_par] BIT NULL, [DesconsiderarNoRateioCobranca_par] BIT NULL, [CategMovFin_par] VARCHAR(5) NULL, [Financiamento_par] BIT NULL,\n" +
+                "  [Cap_par] VARCHAR(30) NULL, [TipoSerie_par] TINYINT NULL, [AplicarCurvaObra_par] BIT NULL)\n" +
+                "INSERT INTO Parcelas (Tipo_par, Descricao_par, AtInat_par) VALUES ('E', 'Entrada', 1)", c))
                 cmd.ExecuteNonQuery();
             _created = true;
         }
