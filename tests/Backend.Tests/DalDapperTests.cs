@@ -118,6 +118,7 @@ namespace Backend.Tests
                 "CREATE TABLE [OcorrenciaAutomaticaParcela] ([NumOca_oap] INT NOT NULL, [TipoPar_oap] VARCHAR(3) NOT NULL, PRIMARY KEY ([NumOca_oap], [TipoPar_oap]))\n" +
                 "CREATE TABLE [Integracao] ([Num_int] INT IDENTITY(1,1) NOT NULL PRIMARY KEY, [Nome_int] VARCHAR(40) NULL, [Descr_int] VARCHAR(250) NULL, [UsrCad_int] VARCHAR(8) NULL,\n" +
                 "  [DataCad_int] DATETIME NULL, [UsrAlt_int] VARCHAR(8) NULL, [DataAlt_int] DATETIME NULL, [Ativo_int] BIT NULL)\n" +
+                "CREATE TABLE [IntegracaoConfig] ([Num_intc] INT IDENTITY(1,1) NOT NULL PRIMARY KEY, [NumInt_intc] INT NULL, [Configuracao_intc] VARCHAR(40) NULL, [Valor_intc] TEXT NULL, [Ativo_intc] BIT NULL)\n" +
                 "CREATE TABLE [ArquivoCategoria] ([Num_arc] INT IDENTITY(1,1) NOT NULL PRIMARY KEY, [Nome_arc] VARCHAR(60) NOT NULL, [NumGru_arc] INT NOT NULL)\n" +
                 "CREATE TABLE [Parcelas] ([Tipo_par] VARCHAR(3) NOT NULL PRIMARY KEY, [Descricao_par] VARCHAR(60) NULL, [AtInat_par] TINYINT NOT NULL, [DataCad_par] DATETIME NULL,\n" +
                 "  [TipoPara_par] VARCHAR(3) NULL, [UsrCad_par] VARCHAR(8) NULL, [CategParc_par] TINYINT NULL, [ForaIRPF_par] BIT NULL, [DesconsiderarNoDescQuitacao_par] BIT NULL,\n" +
