@@ -27,6 +27,8 @@ namespace Backend.Tests
                 var service = uow.NewService<ITiposParcelasService>();
                 Assert.IsType<TiposParcelasService>(service);
                 Assert.Equal("Entrada", service.ConsultarParcelasPorPK("E").Descricao_par);
+                // Of an interface's two classes, the queue's and the SQL Server's, the one marked [SqlServerName].
+                Assert.Equal("Talledex.UAU.Dal.Integracoes.Services.SqlServer", uow.NewService<IDocumentosDigitaisService>().GetType().Namespace);
             }
         }
 
