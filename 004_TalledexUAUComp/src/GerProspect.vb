@@ -370,7 +370,7 @@ Partial Public Class GerProspect
             obj.Query.AddWhereParemeter(_ProspectTel.Where.Fone_ptl)
 
             obj.Query.AddWhereParemeter(DAL.WhereParameter.Conj.Or_, "Fone_tel",
-                                        SqlDbType.VarChar, DAL.WhereParameter.Operand.Equal, _ProspectTel.Where.Fone_ptl)
+                                        SqlDbType.VarChar, DAL.WhereParameter.Operand.Equal, _ProspectTel.Where.Fone_ptl.Value)
 
             obj.Query.CloseParenthesis()
 

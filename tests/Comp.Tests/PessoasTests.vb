@@ -1,5 +1,6 @@
 ' A person's complete data (004 GerPessoas, used by the sales manager) as the tables "Pessoas" and
-' "PesTel", read from the entities' recordsets into a DataSet on the stand-in.
+' "PesTel", read from the entities' recordsets into a DataSet on the stand-in; the prospects that share a new prospect's
+' phone (004 GerProspect, whose notice Prospect/GravarProspect sends).
 <Collection("Banco")>
 Public Class PessoasTests
     Private ReadOnly _banco As BancoFixture
@@ -17,5 +18,16 @@ Public Class PessoasTests
         Dim dados As DataSet = New Talledex.UAU.Comp.GerPessoas().ConsultarDadosCompletosPessoas("91")
         Assert.Equal(1, dados.Tables("Pessoas").Rows.Count)
         Assert.Equal("5551234", CStr(dados.Tables("PesTel").Rows.Cast(Of DataRow)().Single()("Fone_tel")))
+    End Sub
+
+    <Fact>
+    Public Sub ProspectsComOMesmoTelefoneNoProprioCadastroOuNoDaSuaPessoaEmQualquerDdd()
+        _banco.Executar("INSERT INTO Prospect (Num_ppt, Nome_ppt, CodPes_ppt) VALUES (29001, 'Novo', NULL), (29002, 'Mesmo fone', NULL), (29003, 'Fone da pessoa', 29003), (29004, 'Outro', NULL)")
+        _banco.Executar("INSERT INTO ProspectTel (NumProsp_ptl, DDD_ptl, Fone_ptl) VALUES (29001, '62', '32290001'), (29002, '62', '32290001'), (29003, '11', '99990000'), (29004, '62', '32290009')")
+        _banco.Executar("INSERT INTO PesTel (Pes_tel, Ddd_tel, Fone_tel) VALUES (29003, '11', '32290001')")
+
+        Dim repetidos As Talledex.UAU.Repositorio.Prospect = New Talledex.UAU.Comp.GerProspect().ConsultarProspectComFoneRepetido(29001, "62", "32290001")
+        Assert.Equal({"29002 Mesmo fone Sem responsável", "29003 Fone da pessoa Sem responsável"},
+                     repetidos.GetDataTable().Rows.Cast(Of DataRow)().Select(Function(r) $"{r("Num_ppt")} {r("Nome_ppt")} {r("Nome_pes")}").OrderBy(Function(s) s).ToArray())
     End Sub
 End Class
