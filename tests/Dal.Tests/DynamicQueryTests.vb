@@ -65,6 +65,24 @@ Public Class DynamicQueryTests
     End Sub
 
     <Fact>
+    Public Sub AJoinConditionOnAnotherJoinedTableNamesThatTablesColumn()
+        Dim e As New ConfigCadObrigatorio()
+        e.Joins.Add("ProcessosObrig", "P", JoinParameter.enumJoinType.LeftJoin)
+        e.Joins("P").Processo_Obrig.JoinColumn = "Num_proc"
+        e.Joins.Add("ProcessosObrig", "Q", JoinParameter.enumJoinType.InnerJoin)
+        e.Joins("Q").AddJoinCondition(e.Joins("P"), UAUADODBUtil.CriaADODBAParameter("@Num_proc", SqlDbType.SmallInt)).JoinColumn = "Num_proc"
+        e.Joins("Q").AddResultColumn("Desc_proc")
+        e.Where.Tabela_Obrig.Value = "Obras"
+
+        Assert.Equal("SELECT [ConfigCadObrigatorio].*, [Q].[Desc_proc] FROM [ConfigCadObrigatorio]" &
+                     " LEFT JOIN [ProcessosObrig] AS [P] ON [ConfigCadObrigatorio].[Processo_Obrig] = [P].[Num_proc]" &
+                     " INNER JOIN [ProcessosObrig] AS [Q] ON [P].[Num_proc] = [Q].[Num_proc]" &
+                     " WHERE [ConfigCadObrigatorio].[Tabela_Obrig] = @Tabela_Obrig_w0", e.Query.GenerateSQL())
+        Assert.True(e.Query.Load())
+        Assert.Equal("Compras", e.GetColumn("Desc_proc"))
+    End Sub
+
+    <Fact>
     Public Sub AggregateSumsPerGroupUnderItsAlias()
         Dim e As New ConfigCadObrigatorio()
         e.Query.AddResultColumn("Processo_Obrig")
