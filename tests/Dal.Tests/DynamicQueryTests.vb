@@ -116,6 +116,20 @@ Public Class DynamicQueryTests
     End Sub
 
     <Fact>
+    Public Sub AnyLikeMatchesEachPatternOfItsListAndContainsOnTextMatchesAnywhereInIt()
+        Dim e As New ConfigCadObrigatorio()
+        e.Query.AddWhereParemeter(WhereParameter.Conj.AND_, "Tabela_Obrig", SqlDbType.VarChar, WhereParameter.Operand.DifferentLIKE, "'Pes%','Obr%'")
+        e.Query.AddWhereParemeter(WhereParameter.Conj.AND_, "Descricao_Obrig", SqlDbType.VarChar, WhereParameter.Operand.Contains, "lv")
+        Assert.Equal("SELECT * FROM [ConfigCadObrigatorio] WHERE ([Tabela_Obrig] LIKE @Tabela_Obrig_w0 OR [Tabela_Obrig] LIKE @Tabela_Obrig_w1) AND [Descricao_Obrig] LIKE @Descricao_Obrig_w2",
+                     e.Query.GenerateSQL())
+        Assert.Equal({"@Tabela_Obrig_w0=Pes%", "@Tabela_Obrig_w1=Obr%", "@Descricao_Obrig_w2=%lv%"},
+                     e.Query.QueryParameters.Select(Function(p) p.Name & "=" & CStr(p.Value)).ToArray())
+        Assert.True(e.Query.Load())
+        Assert.Equal(1, e.RowCount)
+        Assert.Equal("Obras", e.Tabela_Obrig)
+    End Sub
+
+    <Fact>
     Public Sub AQueryThatNamesItsColumnsGetsOnlyThoseBesideItsExpressions()
         Dim sql = Function(montar As Action(Of ConfigCadObrigatorio))
                       Dim c As New ConfigCadObrigatorio()
