@@ -1,6 +1,7 @@
 ' Tests of BusinessEntity.Save (026) through the table class ConfigCadObrigatorio of 078 on the stand-in:
 ' a new, a changed and a deleted row reach the table; a save failing midway writes nothing, and saves inside the
-' thread's TransactionMgr transaction go or stay with its rollback or commit.
+' thread's TransactionMgr transaction go or stay with its rollback or commit; a save that reads its new rows back gives
+' them their identity (ManifestoEletronicoMunicipDescarregamento).
 
 
 <Collection("SqlServerStandIn")>
@@ -97,7 +98,23 @@ Public Class SaveTests
         tm.CommitTransaction()
         Assert.Equal("Em transação", Descricao(29005))
     End Sub
+
+    <Fact>
+    Public Sub ASaveThatReadsItsNewRowsBackGivesEachTheIdentityTheTableGaveIt()
+        Dim e As New ManifestoEletronicoMunicipDescarregamento()
+        For Each cidade As Integer In {3550, 5300}
+            e.AddNew()
+            e.EmpresaMe_memd = 1
+            e.NumMe_memd = 29007
+            e.NumCid_memd = cidade
+        Next
+        e.Save(True)
+        Dim identidades = e.GetDataTable().Rows.Cast(Of DataRow)().Select(Function(r) $"{r("NumCid_memd")}={r("Num_memd")}").ToArray()
+        Assert.Equal({"3550=" & CStr(_db.Scalar("SELECT Num_memd FROM ManifestoEletronicoMunicipDescarregamento WHERE NumCid_memd = 3550")),
+                      "5300=" & CStr(_db.Scalar("SELECT Num_memd FROM ManifestoEletronicoMunicipDescarregamento WHERE NumCid_memd = 5300"))}, identidades)
+    End Sub
 End Class
+
 
 ''' <summary>The tables the DAL tests read, created once on the stand-in.</summary>
 Friend Module DalSchema
@@ -108,6 +125,7 @@ Friend Module DalSchema
         db.Execute("CREATE TABLE [ConfigCadObrigatorio] ([Processo_Obrig] SMALLINT NOT NULL, [Tabela_Obrig] VARCHAR(100) NOT NULL, [Descricao_Obrig] VARCHAR(150) NOT NULL," &
                    " [Extensao_Obrig] VARCHAR(20) NULL, [UsrAlt_Obrig] VARCHAR(8) NOT NULL, [DataAlt_Obrig] DATETIME NOT NULL, [Anexos_Obrig] TINYINT NULL," &
                    " CONSTRAINT [PK_ConfigCadObrigatorio] PRIMARY KEY ([Processo_Obrig], [Tabela_Obrig]))")
+        db.Execute("CREATE TABLE [ManifestoEletronicoMunicipDescarregamento] ([Num_memd] INT IDENTITY(1,1) NOT NULL PRIMARY KEY, [EmpresaMe_memd] SMALLINT NULL, [NumMe_memd] INT NULL, [NumCid_memd] INT NULL)")
         db.Execute("CREATE TABLE [ProcessosObrig] ([Num_proc] SMALLINT NOT NULL PRIMARY KEY, [Desc_proc] VARCHAR(40) NULL)")
         db.Execute("INSERT INTO ProcessosObrig VALUES (7, 'Compras')" &
                    " INSERT INTO ConfigCadObrigatorio VALUES (7, 'Pessoas', 'CPF', NULL, 'ana', '2024-01-01', 2)" &

@@ -427,6 +427,8 @@ Namespace UAU.DAL
                     End If
                     ExecuteCommand(ComValoresDaLinha(cmd))
                     If habilitaResync AndAlso (status And UAUADODB.RecordStatusEnum.adRecNew) <> 0 Then
+                        ' The insert hands the new identity back in its output parameter; the row is read back by it.
+                        If GetIdentityField() <> "" Then _view.Fields(GetIdentityField()).Value = cmd.Parameters("@" & GetIdentityField()).Value
                         Resync()
                     End If
                     _view.MoveNext()
