@@ -1,7 +1,8 @@
 ' Tests of BusinessEntity.Save (026) through the table class ConfigCadObrigatorio of 078 on the stand-in:
 ' a new, a changed and a deleted row reach the table; a save failing midway writes nothing, and saves inside the
 ' thread's TransactionMgr transaction go or stay with its rollback or commit; a save that reads its new rows back gives
-' them their identity (ManifestoEletronicoMunicipDescarregamento).
+' them their identity (ManifestoEletronicoMunicipDescarregamento); an Info added over loaded rows changes the row of its key or
+' adds one.
 
 
 <Collection("SqlServerStandIn")>
@@ -13,8 +14,8 @@ Public Class SaveTests
         DalSchema.Create(db)
     End Sub
 
-    Private Function Descricao(ByVal processo As Integer) As Object
-        Return _db.Scalar("SELECT Descricao_Obrig FROM ConfigCadObrigatorio WHERE Processo_Obrig = " & processo & " AND Tabela_Obrig = 'Save'")
+    Private Function Descricao(ByVal processo As Integer, Optional ByVal tabela As String = "Save") As Object
+        Return _db.Scalar("SELECT Descricao_Obrig FROM ConfigCadObrigatorio WHERE Processo_Obrig = " & processo & " AND Tabela_Obrig = '" & tabela & "'")
     End Function
 
     <Fact>
@@ -113,7 +114,25 @@ Public Class SaveTests
         Assert.Equal({"3550=" & CStr(_db.Scalar("SELECT Num_memd FROM ManifestoEletronicoMunicipDescarregamento WHERE NumCid_memd = 3550")),
                       "5300=" & CStr(_db.Scalar("SELECT Num_memd FROM ManifestoEletronicoMunicipDescarregamento WHERE NumCid_memd = 5300"))}, identidades)
     End Sub
+
+    <Fact>
+    Public Sub AnInfoWhoseKeyIsLoadedChangesThatRowAndAnotherIsAddedWhenSaved()
+        _db.Execute("INSERT INTO ConfigCadObrigatorio VALUES (29008, 'A', 'Antes A', NULL, 'ana', '2024-01-01', 1)" &
+                    " INSERT INTO ConfigCadObrigatorio VALUES (29008, 'B', 'Antes B', NULL, 'ana', '2024-01-01', 2)")
+        Dim e As New ConfigCadObrigatorio()
+        e.Where.Processo_Obrig.Value = 29008
+        e.Query.Load()
+        For Each tabela In {"B", "C"}
+            e.AddNew(New ConfigCadObrigatorioInfo With {.Processo_Obrig = 29008, .Tabela_Obrig = tabela, .Descricao_Obrig = "Depois " & tabela, .Extensao_Obrig = "pdf",
+                                                        .UsrAlt_Obrig = "bia", .DataAlt_Obrig = New DateTime(2024, 5, 1), .Anexos_Obrig = 9})
+        Next
+        e.Save()
+        Assert.Equal("Antes A", Descricao(29008, "A"))
+        Assert.Equal("Depois B", Descricao(29008, "B"))
+        Assert.Equal("Depois C", Descricao(29008, "C"))
+    End Sub
 End Class
+
 
 
 ''' <summary>The tables the DAL tests read, created once on the stand-in.</summary>
