@@ -2,7 +2,7 @@
 ' a new, a changed and a deleted row reach the table; a save failing midway writes nothing, and saves inside the
 ' thread's TransactionMgr transaction go or stay with its rollback or commit; a save that reads its new rows back gives
 ' them their identity (ManifestoEletronicoMunicipDescarregamento); an Info added over loaded rows changes the row of its key or
-' adds one.
+' adds one; an Info inserted gets its identity, and is altered and deleted by it.
 
 
 <Collection("SqlServerStandIn")>
@@ -131,9 +131,23 @@ Public Class SaveTests
         Assert.Equal("Depois B", Descricao(29008, "B"))
         Assert.Equal("Depois C", Descricao(29008, "C"))
     End Sub
+
+    <Fact>
+    Public Sub AnInfoInsertedGetsItsIdentityAndIsThenAlteredAndDeletedByIt()
+        Dim tabela As New ManifestoEletronicoMunicipDescarregamento()
+        Dim info As New ManifestoEletronicoMunicipDescarregamentoInfo With {.EmpresaMe_memd = 1, .NumMe_memd = 29009, .NumCid_memd = 1100}
+        Dim outra As New ManifestoEletronicoMunicipDescarregamentoInfo With {.EmpresaMe_memd = 1, .NumMe_memd = 29009, .NumCid_memd = 1200}
+        Dim numero As Integer = tabela.Insert(info)
+        tabela.Insert(outra)
+        Assert.Equal(numero, info.Num_memd)
+        Assert.Equal(numero + 1, outra.Num_memd)
+        info.NumCid_memd = 1101
+        tabela.Alter(info)
+        tabela.Delete(outra.Num_memd)
+        Assert.Equal(1, CInt(_db.Scalar("SELECT COUNT(*) FROM ManifestoEletronicoMunicipDescarregamento WHERE NumMe_memd = 29009")))
+        Assert.Equal(1101, CInt(_db.Scalar("SELECT NumCid_memd FROM ManifestoEletronicoMunicipDescarregamento WHERE Num_memd = " & numero)))
+    End Sub
 End Class
-
-
 
 ''' <summary>The tables the DAL tests read, created once on the stand-in.</summary>
 Friend Module DalSchema
