@@ -1,5 +1,6 @@
 // The processes an envelope is linked to, as the signed document's comments read them (054 DocumentosEnvelopesService,
-// found through the unit of work), on the stand-in.
+// found through the unit of work), on the stand-in; an integration and its settings saved by 054 DocumentosDigitaisService,
+// new ones inserted with their new number and numbered ones updated.
 using System.Data;
 using System.Data.SqlClient;
 using System.Linq;
@@ -17,6 +18,7 @@ namespace Backend.Tests
         public DocumentosEnvelopesTests(SqlServerStandInFixture db)
         {
             _db = db;
+            DalTables.Create(db);
             TestAppSettings.Set("UAUConnection", db.ConnectionString);
         }
 
@@ -37,6 +39,29 @@ namespace Backend.Tests
                 DataTable links = uow.NewService<IDocumentosEnvelopesService>().ConsultarProcessoVincDocumentID("8");
                 Assert.Equal(new[] { "Venda 10", "Pessoa 77" }, links.AsEnumerable().Select(r => r["Tipo"] + " " + r["Processo"]));
                 Assert.Equal((short)2, links.Rows[0]["Empresa"]);
+            }
+        }
+
+        [Fact]
+        public void AnIntegrationWithNoNumberIsInsertedWithItsSettingsLinkedToItsNewNumberAndOneWithANumberIsUpdated()
+        {
+            using (IUauSqlUnitOfWork uow = UauUnitOfWorkEx.SqlNewUnitOfWork())
+            {
+                var service = uow.NewService<IDocumentosDigitaisService>();
+                var integracao = service.IntegracaoCreateNew("Assinatura 29011", "Nova");
+                var configuracao = service.IntegracaoConfigCreateNew(0, "Code", "c1");
+                uow.Begin();
+                service.GravarIntegracaoConfiguracao(integracao, new[] { configuracao });
+                uow.Commit();
+                Assert.True(integracao.Num_int > 0);
+                Assert.Equal(integracao.Num_int, configuracao.NumInt_intc);
+
+                integracao.Descr_int = "Alterada";
+                configuracao.Valor_intc = "c2";
+                service.GravarIntegracaoConfiguracao(integracao, new[] { configuracao, service.IntegracaoConfigCreateNew(0, "Pasta", "p1") });
+                Assert.Equal("Alterada", service.ConsultarUltimaIntegracaoCadastrada("Assinatura 29011").Descr_int);
+                Assert.Equal(new[] { "Code=c2", "Pasta=p1" },
+                    service.ConsultarConfiguracao("Assinatura 29011").Select(c => c.Configuracao_intc + "=" + c.Valor_intc).OrderBy(c => c));
             }
         }
     }
