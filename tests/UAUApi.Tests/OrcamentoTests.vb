@@ -376,4 +376,27 @@ Public Class OrcamentoTests
         Assert.Contains("Alteração inválida. O orçamento: 2 está aprovado.", enviar("AlterarInsumoOrcamento", insumo(2, "I28800", 0)))
         Assert.Equal(1, CInt(api.Executar("SELECT COUNT(*) FROM CInsOrca WHERE Empresa_cio = 28800 AND NumOrca_cio = 1")))
     End Sub
+
+    ''' <summary>
+    ''' A labour input put in a budget's composition as a charge (encargo), with no price given, is added as a charge.
+    ''' </summary>
+    <Fact>
+    Public Sub InsumoDeMaoDeObraIncluidoComoEncargoSemPreco()
+        api.Permitir("OBORCOBR")
+        For Each comando In {
+            "INSERT INTO Empresas (Codigo_emp, Desc_emp) VALUES (30400, 'Encargo 30400')",
+            "INSERT INTO Obras (Empresa_obr, Cod_obr, Descr_obr, Status_obr) VALUES (30400, 'O3040', 'Torre', 0)",
+            "INSERT INTO Orcamento (Empresa_orc, Obra_orc, Cod_orc, Desc_orc) VALUES (30400, 'O3040', 1, 'Torre')",
+            "INSERT INTO Composicoes (Cod_comp, Descr_comp, Unid_comp, Prod_comp, Custo_comp, CivilPes_comp, AtInat_comp) VALUES ('C30400', 'Alvenaria', 'm2', 1, 'D', 0, 0)",
+            "INSERT INTO InsumosGeral (Cod_ins, Descr_ins, Unid_ins, Preco_ins, Tipo_ins, Encargo_ins, AtInat_ins) VALUES ('I30400', 'Pedreiro', 'h', 20, 1, 0, 0)",
+            "INSERT INTO UnidInsumoGeral (CodIns_UnIns, CodUn_UnIns, Padrao_UnIns) VALUES ('I30400', 'h', 1)",
+            "INSERT INTO Planilha (Empresa_pla, Obra_pla, NumOrca_pla, Serv_pla, Item_pla, Qdade_pla) VALUES (30400, 'O3040', 1, 'C30400', '01', 10)"}
+            api.Executar(comando)
+        Next
+
+        api.Postar("Orcamento/InserirInsumoOrcamento", JsonConvert.SerializeObject(New With {.InsumosOrcamento = {New With {.empresa = 30400, .obra = "O3040", .orcamento = 1,
+            .composicao = "C30400", .insumo = "I30400", .usuario = "API", .quantidade = 2, .tipoInsumo = 1, .encargo = 1}}}))
+        Assert.Equal(1, CInt(api.Executar("SELECT Encargo_cio FROM CInsOrca WHERE Empresa_cio = 30400 AND Comp_cio = 'C30400' AND Ins_cio = 'I30400'")))
+    End Sub
+
 End Class

@@ -2545,10 +2545,9 @@ Public Class Orcamento
                     'Prepara a classe de inserir CInsOrca
                     cInsOrcaInfo = gerOrca.PrepararCInsOrcaParaInserir(Empresa, Me.Obra, NumeroOrcamento, insumo, composicao, quantidade, preco, tipoIns, encargo)
 
-                    ' encargo counts as "Sim" only when it is given and equals enSim. Insert
-                    ' validates the price computed into cInsOrcaInfo; update validates the
-                    ' caller's preco.
-                    resultado = validar.ValidarAlteracoesEmCinsOrca(acao, cInsOrcaInfo.Ins_cio, cInsOrcaInfo.Comp_cio, cInsOrcaInfo.Tipo_cio, cInsOrcaInfo.Encargo_cio, If(Not IsNothing(encargo), encargo.Equals(enEncargo.enSim), False), cInsOrcaInfo.Preco_cio)
+                    ' encargo counts as "Sim" only when it is given and equals enSim. Like the
+                    ' update, the insert validates the caller's preco.
+                    resultado = validar.ValidarAlteracoesEmCinsOrca(acao, cInsOrcaInfo.Ins_cio, cInsOrcaInfo.Comp_cio, cInsOrcaInfo.Tipo_cio, cInsOrcaInfo.Encargo_cio, If(Not IsNothing(encargo), encargo.Equals(enEncargo.enSim), False), preco)
                     If Not resultado.Sucesso Then
                         Return resultado.Mensagem
                     End If
