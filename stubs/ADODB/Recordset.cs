@@ -144,7 +144,7 @@ namespace UAUADODB
         public object Filter
         {
             get => _filter;
-            set { _filter = value is Missing || value == null ? "" : value; Rebuild(); }
+            set { _filter = value is Missing || value == null ? "" : value; if (_open) Rebuild(); }
         }
 
         public string Sort

@@ -399,4 +399,21 @@ Public Class OrcamentoTests
         Assert.Equal(1, CInt(api.Executar("SELECT Encargo_cio FROM CInsOrca WHERE Empresa_cio = 30400 AND Comp_cio = 'C30400' AND Ins_cio = 'I30400'")))
     End Sub
 
+    ''' <summary>A service whose composition has no inputs is put in the budget alone.</summary>
+    <Fact>
+    Public Sub ServicoDeComposicaoSemInsumosIncluido()
+        api.Permitir("OBORCOBR")
+        For Each comando In {
+            "INSERT INTO Empresas (Codigo_emp, Desc_emp) VALUES (30401, 'Servico 30401')",
+            "INSERT INTO Obras (Empresa_obr, Cod_obr, Descr_obr, Status_obr) VALUES (30401, 'O3041', 'Torre', 0)",
+            "INSERT INTO Orcamento (Empresa_orc, Obra_orc, Cod_orc, Desc_orc) VALUES (30401, 'O3041', 1, 'Torre')",
+            "INSERT INTO Composicoes (Cod_comp, Descr_comp, Unid_comp, Prod_comp, Custo_comp, CivilPes_comp, AtInat_comp) VALUES ('C30401', 'Limpeza', 'm2', 1, 'D', 0, 0)"}
+            api.Executar(comando)
+        Next
+
+        api.Postar("Orcamento/InserirServicoOrcamento", JsonConvert.SerializeObject(New With {.ServicosOrcamento = {New With {
+            .empresa = 30401, .obra = "O3041", .numOrcamento = 1, .item = "01", .servico = "C30401", .quantidade = 10, .usuario = "API"}}}))
+        Assert.Equal("C30401", api.Executar("SELECT Serv_pla FROM Planilha WHERE Empresa_pla = 30401"))
+        Assert.Equal(0, CInt(api.Executar("SELECT COUNT(*) FROM CInsOrca WHERE Empresa_cio = 30401")))
+    End Sub
 End Class
