@@ -11,23 +11,6 @@ namespace Talledex.UAU.ConfigInadimplencia.Helpers
     public static class SistemaHelper
     {
         /// <summary>
-        /// The member whose code equals value, or the enum's zero member when none does.
-        /// </summary>
-        public static TEnum GetEnumByValue<TEnum>(string value)
-        {
-            foreach (TEnum item in Enum.GetValues(typeof(TEnum)).Cast<TEnum>())
-            {
-                var att = (item as Enum).GetAttribute<EnumValueAttribute>();
-                if (att != null && att.Valor == value)
-                {
-                    return item;
-                }
-            }
-
-            return default(TEnum);
-        }
-
-        /// <summary>
         /// The label of the given member, or an empty string when it has none.
         /// </summary>
         public static string GetDescricaoStatus(Enum status)

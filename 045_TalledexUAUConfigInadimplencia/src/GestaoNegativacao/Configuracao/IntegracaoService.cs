@@ -1754,10 +1754,11 @@ namespace Talledex.UAU.ConfigInadimplencia.GestaoNegativacao.Configuracao
 
                         if (!string.IsNullOrWhiteSpace(infoConfigAntigoSpcBv.TipoDocumento))
                         {
-                            // The old Boa Vista layout kept the document type as text. It is
-                            // converted through the TipoDocumento enum and stored as that enum's
-                            // integer value.
-                            int idTipoDocumento = (int)SistemaHelper.GetEnumByValue<TipoDocumento>(infoConfigAntigoSpcBv.TipoDocumento);
+                            // The old Boa Vista layout kept the document type as the bureau's
+                            // two-letter code, sent as is. It is stored as the number of the
+                            // TipoDocumento member whose label starts with that code.
+                            int idTipoDocumento = (int)Enum.GetValues(typeof(TipoDocumento)).Cast<TipoDocumento>()
+                                .FirstOrDefault(t => SistemaHelper.GetDescricaoStatus(t).Split('-')[0].Trim() == infoConfigAntigoSpcBv.TipoDocumento.Split('-')[0].Trim());
 
                             infoConfiguracao.TipoDocumento = idTipoDocumento;
                         }
