@@ -33,6 +33,15 @@ Public Class DynamicQueryTests
     End Sub
 
     <Fact>
+    Public Sub GreaterThenAndLessThenAreStrictComparisons()
+        Dim e As New ConfigCadObrigatorio()
+        e.Query.AddWhereParemeter(WhereParameter.Conj.AND_, "Processo_Obrig", SqlDbType.Int, WhereParameter.Operand.GreaterThen, 2)
+        e.Query.AddWhereParemeter(WhereParameter.Conj.AND_, "Anexos_Obrig", SqlDbType.TinyInt, WhereParameter.Operand.LessThen, 3)
+
+        Assert.Equal("SELECT * FROM [ConfigCadObrigatorio] WHERE [Processo_Obrig] > @Processo_Obrig_w0 AND [Anexos_Obrig] < @Anexos_Obrig_w1", e.Query.GenerateSQL())
+    End Sub
+
+    <Fact>
     Public Sub JoinQualifiesTheColumnsAndJoinsOnTheJoinColumn()
         Dim e As New ConfigCadObrigatorio()
         e.Query.AddResultColumn("Tabela_Obrig")

@@ -57,6 +57,7 @@ Namespace UAU.DAL
             GreatThan = 3
             Greater_Than = 3
             Major = 3
+            GreaterThen = 3
             GreaterOrEqual = 4
             MaiorOuIgual = 4
             Greater_Equal = 4
@@ -74,7 +75,6 @@ Namespace UAU.DAL
             GT_OR_EQUAL = 4
             Bigger_Equal = 4
             Greater_Than_or_Equal_To = 4
-            GreaterThen = 4
             Menor = 5
             Lower = 5
             Less = 5
