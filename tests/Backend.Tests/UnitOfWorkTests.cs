@@ -58,5 +58,17 @@ namespace Backend.Tests
                 Assert.Equal("Transação", service.ConsultarParcelasPorPK("293").Descricao_par);
             }
         }
+
+        public interface IServicoSemClasse { }
+
+        [Fact]
+        public void ServiceNoClassImplementsIsRefusedWithTheMessageSayingSo()
+        {
+            using (IUauSqlUnitOfWork uow = UauUnitOfWorkEx.SqlNewUnitOfWork())
+            {
+                var erro = Assert.Throws<Exception>(() => uow.NewService<IServicoSemClasse>());
+                Assert.Contains("Não existe nenhuma classe para o SQL Server que implementa o serviço " + typeof(IServicoSemClasse).FullName, erro.Message);
+            }
+        }
     }
 }

@@ -20,7 +20,7 @@ namespace Talledex.UAU.Injector.Hosting
 
             if (listaFactorys == null || listaFactorys.Length == 0)
             {
-                return null;
+                return new Type[0];
             }
 
             return listaFactorys
