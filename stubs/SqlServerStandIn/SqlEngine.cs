@@ -200,7 +200,9 @@ namespace SqlServerStandIn
         {
             var cmd = _db.CreateCommand();
             Func<string, object> variable = name => { object v; return vars.TryGetValue(name, out v) ? v : null; };
-            cmd.CommandText = SqlRewriter.Rewrite(statement, variable, _dayFirst);
+            // A PIVOT groups by the columns of its source that it doesn't turn, which the source's query names.
+            Func<List<SqlToken>, List<string>> pivot = statement.Any(t => t.Is("PIVOT")) ? q => Columns(q, vars) : (Func<List<SqlToken>, List<string>>)null;
+            cmd.CommandText = SqlRewriter.Rewrite(statement, variable, _dayFirst, pivot);
             // An APPLY whose subquery reads the tables before it (SQLite's joins may not) is rewritten as one that does.
             if (statement.Any(t => t.Is("APPLY")))
                 try { cmd.Prepare(); }
@@ -214,7 +216,7 @@ namespace SqlServerStandIn
                         var qualified = SqlRewriter.OnScope(statement, e.Message.Substring(40).TrimEnd('.', '\''), TableColumns);
                         if (qualified == null) break;
                         statement = qualified;
-                        cmd.CommandText = SqlRewriter.Rewrite(statement, variable, _dayFirst);
+                        cmd.CommandText = SqlRewriter.Rewrite(statement, variable, _dayFirst, pivot);
                     }
             foreach (var name in statement.Where(t => t.Kind == TokenKind.Variable).Select(t => t.Text).Distinct(StringComparer.OrdinalIgnoreCase))
             {

@@ -172,7 +172,7 @@ namespace SqlServerStandIn
         /// <summary>Rewrites one T-SQL statement into SQLite's dialect.</summary>
         public static string Rewrite(List<SqlToken> input, Func<string, object> variable, bool dayFirst, Func<List<SqlToken>, List<string>> columns = null)
         {
-            var tokens = Normalize(TableFunctions.Expand(input));
+            var tokens = Normalize(TableFunctions.Expand(Pivot(input, columns)));
             for (int i = 0; i < tokens.Count; i++)
             {
                 // A date written as text ('12/31/2024', after SET DATEFORMAT dmy '31/12/2024') is kept as this stand-in stores dates.
@@ -296,6 +296,48 @@ namespace SqlServerStandIn
                 changed = true;
             }
             return changed ? t : null;
+        }
+
+        /// <summary>source PIVOT (AGG(column) FOR x IN ([a], [b], ...)) [AS] p (T-SQL's turning of rows into columns, which SQLite
+        /// lacks): a subquery that groups the source's rows by its other columns (columns names the source's), each value a column
+        /// AGG(CASE WHEN x = a THEN column END) AS [a], after them.</summary>
+        private static List<SqlToken> Pivot(List<SqlToken> t, Func<List<SqlToken>, List<string>> columns)
+        {
+            for (int i = 1; columns != null && i + 1 < t.Count; i++)
+            {
+                if (!t[i].Is("PIVOT") || !t[i + 1].IsSymbol("(")) continue;
+                int from = i - 1;
+                for (int depth = 0; from > 0 && !(depth == 0 && (t[from].Is("FROM") || t[from].Is("JOIN") || t[from].IsSymbol(","))); from--)
+                {
+                    if (t[from].IsSymbol(")")) depth++;
+                    else if (t[from].IsSymbol("(")) depth--;
+                }
+                int close = Close(t, i + 1), aggregate = i + 2, value = Close(t, i + 3), forAt = value + 1;
+                int inAt = t.FindIndex(forAt, x => x.Is("IN"));
+                var source = t.GetRange(from + 1, i - from - 1);
+                var pivoted = new HashSet<string>(new[] { t[value - 1].Text, t[inAt - 1].Text }, StringComparer.OrdinalIgnoreCase);
+                var all = columns(Tokenize("SELECT * FROM").Concat(source).ToList());
+                if (all.Count == 0) continue;
+                var others = all.Where(c => !pivoted.Contains(c)).ToList();
+                var q = Tokenize("( SELECT");
+                foreach (var c in others) q.AddRange(new[] { new SqlToken(TokenKind.Name, c), Sym(",") });
+                foreach (var item in Arguments(t, inAt + 2, Close(t, inAt + 1)))
+                {
+                    double number;
+                    bool numeric = double.TryParse(item[0].Text, System.Globalization.NumberStyles.Float, System.Globalization.CultureInfo.InvariantCulture, out number);
+                    q.AddRange(new[] { t[aggregate], Sym("("), new SqlToken(TokenKind.Word, "CASE"), new SqlToken(TokenKind.Word, "WHEN") });
+                    q.AddRange(t.GetRange(forAt + 1, inAt - forAt - 1));
+                    q.AddRange(new[] { Sym("="), new SqlToken(numeric ? TokenKind.Number : TokenKind.String, item[0].Text), new SqlToken(TokenKind.Word, "THEN") });
+                    q.AddRange(t.GetRange(aggregate + 2, value - aggregate - 2));
+                    q.AddRange(new[] { new SqlToken(TokenKind.Word, "END"), Sym(")"), new SqlToken(TokenKind.Word, "AS"), new SqlToken(TokenKind.Name, item[0].Text), Sym(",") });
+                }
+                q[q.Count - 1] = new SqlToken(TokenKind.Word, "FROM");
+                q.AddRange(source);
+                if (others.Count > 0) q.AddRange(Tokenize("GROUP BY " + string.Join(", ", others.Select(c => "[" + c + "]"))));
+                q.Add(Sym(")"));
+                t = t.GetRange(0, from + 1).Concat(q).Concat(t.GetRange(close + 1, t.Count - close - 1)).ToList();
+            }
+            return t;
         }
 
         /// <summary>A pass that reads the statement from its first word, run on the statement after its common table expressions

@@ -121,6 +121,19 @@ namespace Backend.Tests
         }
 
         [Fact]
+        public void PivotTurnsEachValueIntoAColumnGroupedByTheOtherColumns()
+        {
+            using (var c = _db.Open())
+            {
+                NonQuery(c, "CREATE TABLE PivotCaps (Num INT, Tipo SMALLINT, Cap VARCHAR(30)); INSERT INTO PivotCaps VALUES (1, 0, 'A'), (1, 2, 'B'), (2, 0, 'C'), (2, 9, 'D')");
+                const string porNumero = "SELECT [0] + '/' + ISNULL([2], '-') FROM PivotCaps AS C PIVOT (MAX(C.Cap) FOR C.Tipo IN ([0], [2])) AS P WHERE P.Num = ";
+                Assert.Equal("A/B", Scalar(c, porNumero + "1"));
+                Assert.Equal("C/-", Scalar(c, porNumero + "2"));
+                Assert.Equal(21, Convert.ToInt32(Scalar(c, "SELECT [0] * 10 + [2] FROM (SELECT Tipo, Cap FROM PivotCaps WHERE Tipo < 9) C PIVOT (COUNT(Cap) FOR Tipo IN ([0], [2])) P")));
+            }
+        }
+
+        [Fact]
         public void ColumnNamedWithEqualsTakesThatName()
         {
             using (var c = _db.Open())
