@@ -241,7 +241,7 @@ Partial Public Class PropostaController
                     ' advance flag and a calculation date. The same date is passed as both the
                     ' start and end date. Otherwise the stored installments are returned as they
                     ' are.
-                    If request.valorAntecipado IsNot Nothing AndAlso request.dataCalculo IsNot Nothing AndAlso request.dataCalculo <> Nothing Then
+                    If request.valorAntecipado IsNot Nothing AndAlso request.dataCalculo IsNot Nothing AndAlso request.dataCalculo.Value <> Nothing Then
                         dtPropostas = GerVenda.RetornarParcelasReajustadasProposta(CType(objPropostaVenda.DefaultView.Fields("Empresa_pven").Value, Short),
                             CStr(objPropostaVenda.DefaultView.Fields("Obra_pven").Value), CDbl(request.numProposta), String.Empty, CDate(request.dataCalculo), CDate(request.dataCalculo), CBool(request.valorAntecipado))
 
