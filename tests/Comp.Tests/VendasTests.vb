@@ -108,7 +108,7 @@ Public Class VendasTests
     ''' <summary>
     ''' An instalment's calculated value (048 AmbienteCalculoParcelas over 006 RotinasCalcParcela, as 018 GerVenda's
     ''' RetornarParcelasReajustadasVenda and …Proposta calculate each row for the routes Recebiveis/ParcelasECobrancasDoCliente
-    ''' and Proposta/ConsultarPropostaPorId, whose queries read a view and a PIVOT the stand-in lacks): paid within the grace
+    ''' (whose query reads a view the stand-in lacks) and Proposta/ConsultarPropostaPorId): paid within the grace
     ''' days it is its value; after them it takes the fine and simple late interest by day from the due date itself, or by
     ''' month (months crossed plus one) when the sale counts late interest monthly.
     ''' </summary>
