@@ -316,7 +316,12 @@ namespace SqlServerStandIn
                 int inAt = t.FindIndex(forAt, x => x.Is("IN"));
                 var source = t.GetRange(from + 1, i - from - 1);
                 var pivoted = new HashSet<string>(new[] { t[value - 1].Text, t[inAt - 1].Text }, StringComparer.OrdinalIgnoreCase);
-                var all = columns(Tokenize("SELECT * FROM").Concat(source).ToList());
+                // A source that reads the statement's common table expressions is named with them before it.
+                int body = 0;
+                if (t[0].Is("WITH"))
+                    for (int depth = 0; body < t.Count && !(depth == 0 && t[body].Is("SELECT")); body++)
+                        depth += t[body].IsSymbol("(") ? 1 : t[body].IsSymbol(")") ? -1 : 0;
+                var all = columns(t.GetRange(0, body).Concat(Tokenize("SELECT * FROM")).Concat(source).ToList());
                 if (all.Count == 0) continue;
                 var others = all.Where(c => !pivoted.Contains(c)).ToList();
                 var q = Tokenize("( SELECT");

@@ -129,7 +129,7 @@ namespace Backend.Tests
                 const string porNumero = "SELECT [0] + '/' + ISNULL([2], '-') FROM PivotCaps AS C PIVOT (MAX(C.Cap) FOR C.Tipo IN ([0], [2])) AS P WHERE P.Num = ";
                 Assert.Equal("A/B", Scalar(c, porNumero + "1"));
                 Assert.Equal("C/-", Scalar(c, porNumero + "2"));
-                Assert.Equal(21, Convert.ToInt32(Scalar(c, "SELECT [0] * 10 + [2] FROM (SELECT Tipo, Cap FROM PivotCaps WHERE Tipo < 9) C PIVOT (COUNT(Cap) FOR Tipo IN ([0], [2])) P")));
+                Assert.Equal(21, Convert.ToInt32(Scalar(c, "WITH B AS (SELECT Tipo, Cap FROM PivotCaps WHERE Tipo < 9) SELECT [0] * 10 + [2] FROM (SELECT Tipo, Cap FROM B) C PIVOT (COUNT(Cap) FOR Tipo IN ([0], [2])) P")));
             }
         }
 
