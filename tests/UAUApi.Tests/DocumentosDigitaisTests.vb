@@ -38,7 +38,8 @@ Public Class DocumentosDigitaisTests
 
     ''' <summary>
     ''' ClickSign's signed notice of a closed document sets its envelope and the signer it names as completed; the same
-    ''' notice with a signature that doesn't match the body is refused and changes nothing.
+    ''' notice with a signature that doesn't match the body, or rightly signed from an address not ClickSign's, is refused,
+    ''' and one of an event not followed (upload) is answered OK; these change nothing.
     ''' </summary>
     <Fact>
     Public Sub AvisoDaClickSignConcluiEnvelopeEAssinante()
@@ -51,22 +52,27 @@ Public Class DocumentosDigitaisTests
         api.Executar($"INSERT INTO EnvelopesDocs (NumEnv_envd, Nome_envd, Extensao_envd, Ordem_envd, ParametroExterno_envd) VALUES ({envelope}, 'Contrato', 'pdf', 1, 'DOC12140')")
         api.Executar($"INSERT INTO EnvelopesAssinaturas (NumEnvd_enva, Email_enva, Nome_enva, Status_enva, Ordem_enva) SELECT Num_envd, 'ana12140@doze.example', 'Ana 12140', 0, 1 FROM EnvelopesDocs WHERE NumEnv_envd = {envelope}")
         Dim corpo = "{""event"":{""name"":""close""},""document"":{""key"":""DOC12140"",""signers"":[{""request_signature_key"":""REQ12140"",""email"":""ANA12140@doze.example""}]}}"
-        Dim enviar = Function(assinatura As String)
+        Dim enviar = Function(assinatura As String, ip As String, evento As String)
                          Dim pedido As New HttpRequestMessage(HttpMethod.Post, "api/v1/DocumentosDigitais/ClicksignEnvelopeStatus") With {.Content = New StringContent(corpo, Text.Encoding.UTF8, "application/json")}
-                         pedido.Headers.Add("Event", "close")
+                         pedido.Headers.Add("Event", evento)
                          pedido.Headers.Add("Content-Hmac", "sha256=" & assinatura)
-                         pedido.Headers.Add("X-Forwarded-For", "54.210.30.253")
+                         pedido.Headers.Add("X-Forwarded-For", ip)
                          Return api.Cliente.SendAsync(pedido).Result
                      End Function
         Dim situacao = Function() $"{api.Executar($"SELECT Status_env FROM Envelopes WHERE Num_env = {envelope}")} {api.Executar("SELECT Status_enva FROM EnvelopesAssinaturas WHERE Nome_enva = 'Ana 12140'")}"
 
-        Dim recusado = enviar(New String("0"c, 64))
+        Dim recusado = enviar(New String("0"c, 64), "54.210.30.253", "close")
         Assert.Equal(Net.HttpStatusCode.BadRequest, recusado.StatusCode)
         Assert.Contains("HMAC inválido!", recusado.Content.ReadAsStringAsync().Result)
         Assert.Equal("0 0", situacao())
 
         Using hmac As New Security.Cryptography.HMACSHA256(Text.Encoding.UTF8.GetBytes(segredo))
-            Dim aceito = enviar(BitConverter.ToString(hmac.ComputeHash(Text.Encoding.UTF8.GetBytes(corpo))).Replace("-", "").ToLower())
+            Dim certa = BitConverter.ToString(hmac.ComputeHash(Text.Encoding.UTF8.GetBytes(corpo))).Replace("-", "").ToLower()
+            Dim outroIp = enviar(certa, "10.0.12.140", "close")
+            Assert.Contains("IP inválido!", outroIp.Content.ReadAsStringAsync().Result)
+            Assert.Equal(Net.HttpStatusCode.OK, enviar(certa, "54.210.30.253", "upload").StatusCode)
+            Assert.Equal("0 0", situacao())
+            Dim aceito = enviar(certa, "54.210.30.253", "close")
             Assert.Equal(Net.HttpStatusCode.OK, aceito.StatusCode)
         End Using
         Assert.Equal("2 2", situacao())
