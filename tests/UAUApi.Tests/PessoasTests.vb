@@ -35,6 +35,28 @@ Public Class PessoasTests
         Assert.True(JObject.Parse(texto).Value(Of Boolean)("Sucesso"), texto)
         Assert.Equal("Elisa Rocha", api.Executar($"SELECT Nome_pes FROM Pessoas WHERE Cod_pes = {codigo} AND Cpf_pes = '86288366757'"))
         Assert.Equal(1, CInt(api.Executar($"SELECT Sexo_pf FROM PesFis WHERE Cod_pf = {codigo}")))
+        ' The LGPD audit logs the inclusion (1) in the people context (200) under the person's code, none under a prospect's.
+        Assert.Equal("1 200 -", api.Executar($"SELECT CAST(Acao_PLog AS VARCHAR) + ' ' + CAST(CodClgpd_Plog AS VARCHAR) + ' ' + ISNULL(CAST(CodProspect_PLog AS VARCHAR), '-') FROM PesLogAudit WHERE CodPes_PLog = {codigo}"))
+    End Sub
+
+    ''' <summary>
+    ''' A phone of a person whose sensitive data are locked by the LGPD (BloqueioLgpd_Pes 1) is kept, the refusal giving the
+    ''' law's notice, and nothing is logged; an unlocked person's phone is deleted and the audit logs the exclusion (3) in the
+    ''' phone context (201) under the person's code.
+    ''' </summary>
+    <Fact>
+    Public Sub TelefoneDePessoaBloqueadaPelaLgpdFicaEExclusaoVaiParaOLog()
+        api.Permitir("GETELPES")
+        api.Executar("INSERT INTO Pessoas (Cod_pes, Nome_pes, Tipo_pes, BloqueioLgpd_Pes) VALUES (30800, 'Rita Lima', 0, 1), (30801, 'Caio Lima', 0, 0)")
+        api.Executar("INSERT INTO PesTel (Pes_tel, Fone_tel, Ddd_tel, Ram_tel, Tipo_tel, Principal_tel) VALUES (30800, '3080000', '62', '', 0, 0), (30801, '3080100', '62', '', 0, 0)")
+        Dim excluir = Function(pessoa As Integer) api.Cliente.PostAsync("api/v1/Pessoas/ExcluirTelefone", New StringContent(
+            $"{{""Numero"":{pessoa},""Telefones"":[{{""DDD"":""62"",""Telefone"":""{pessoa}00""}}]}}", Text.Encoding.UTF8, "application/json")).Result
+
+        Assert.Contains("LEI N. 13.709 (LGPD)", excluir(30800).Content.ReadAsStringAsync().Result)
+        Assert.Equal(Net.HttpStatusCode.OK, excluir(30801).StatusCode)
+        Assert.Equal("1 30800", api.Executar("SELECT CAST(COUNT(*) AS VARCHAR) + ' ' + CAST(MAX(Pes_tel) AS VARCHAR) FROM PesTel WHERE Pes_tel IN (30800, 30801)"))
+        Assert.Equal("3 201 -", api.Executar("SELECT CAST(Acao_PLog AS VARCHAR) + ' ' + CAST(CodClgpd_Plog AS VARCHAR) + ' ' + ISNULL(CAST(CodProspect_PLog AS VARCHAR), '-') FROM PesLogAudit WHERE CodPes_PLog = 30801"))
+        Assert.Equal(0, CInt(api.Executar("SELECT COUNT(*) FROM PesLogAudit WHERE CodPes_PLog = 30800")))
     End Sub
 
     ''' <summary>

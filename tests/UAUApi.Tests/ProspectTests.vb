@@ -30,6 +30,8 @@ Public Class ProspectTests
         Dim numero = api.Executar("SELECT Num_ppt FROM Prospect WHERE CPF_ppt = '30204050685' AND Nome_ppt = 'Lia Prado'")
         Assert.Equal("32223333", api.Executar($"SELECT Fone_ptl FROM ProspectTel WHERE NumProsp_ptl = {numero}"))
         Assert.Equal(1, CInt(api.Executar($"SELECT Sexo_ppf FROM ProspectFis WHERE NumPpt_ppf = {numero}")))
+        ' The LGPD audit logs the inclusion (1) in the prospects context (300) under the prospect's number, none under a person's.
+        Assert.Equal("1 300 -", api.Executar($"SELECT CAST(Acao_PLog AS VARCHAR) + ' ' + CAST(CodClgpd_Plog AS VARCHAR) + ' ' + ISNULL(CAST(CodPes_PLog AS VARCHAR), '-') FROM PesLogAudit WHERE CodProspect_PLog = {numero}"))
     End Sub
 
     ''' <summary>A prospect's principal address comes back with its own-home flag, a tinyint its query reads through ISNULL.</summary>
