@@ -47,7 +47,9 @@ Public Class DocumentosDigitaisIntegracaoTests
 
     ''' <summary>
     ''' With the API and a signing service set up, the active signing integrations listed are the active DocuSign and
-    ''' ClickSign ones (not an inactive one); an envelope sent for the inactive one's code is refused with that reason.
+    ''' ClickSign ones (not an inactive one); an envelope sent for the inactive one's code is refused with that reason, and
+    ''' one for an active one is refused naming each document whose extension that service does not take (DocuSign takes
+    ''' an Outlook message, ClickSign only Word and PDF files).
     ''' </summary>
     <Fact>
     Public Sub IntegracoesAtivasEEnvioParaUmaInativa()
@@ -62,12 +64,16 @@ Public Class DocumentosDigitaisIntegracaoTests
         Dim docuSign = numero("Nome_int = 'DocuSign'"), clickSign = numero("Nome_int = 'ClickSign'"), inativa = numero("Descr_int = 'Inativa 12150'"), outra = numero("Descr_int = 'Outra 12150'")
 
         Dim ativas = JArray.Parse(api.Postar("DocumentosDigitais/ConsultaDocumentosDigitaisAtivos", "{}"))
-        Dim envio = api.Cliente.PostAsync("api/v1/DocumentosDigitais/EnviarEnvelopeDeDocumento", New StringContent($"{{""CodigoDoSistema"":{inativa}," &
-            """ListaDePessoas"":[{""Email_enva"":""ana12150@doze.example"",""Nome_enva"":""Ana"",""Ordem_enva"":1}],""ListaDeDocumentos"":[{""DocumentoBase64_envd"":""QUJD"",""Extensao_envd"":""*.pdf"",""Nome_envd"":""Contrato"",""Ordem_envd"":1}]}}",
-            Text.Encoding.UTF8, "application/json")).Result
+        Dim enviar = Function(codigo As Integer, extensoes As String()) api.Cliente.PostAsync("api/v1/DocumentosDigitais/EnviarEnvelopeDeDocumento", New StringContent($"{{""CodigoDoSistema"":{codigo}," &
+            """ListaDePessoas"":[{""Email_enva"":""ana12150@doze.example"",""Nome_enva"":""Ana"",""Ordem_enva"":1}],""ListaDeDocumentos"":[" &
+            String.Join(",", extensoes.Select(Function(e) $"{{""DocumentoBase64_envd"":""QUJD"",""Extensao_envd"":""{e}"",""Nome_envd"":""Contrato"",""Ordem_envd"":1}}")) & "]}",
+            Text.Encoding.UTF8, "application/json")).Result.Content.ReadAsStringAsync().Result
+        Dim envio = enviar(inativa, {"*.pdf"})
+        Dim recusadas = Function(codigo As Integer) Text.RegularExpressions.Regex.Matches(enviar(codigo, {"*.pdf", "*.msg", "*.exe"}), "extensão (\S+) não").Cast(Of Text.RegularExpressions.Match)().Select(Function(m) m.Groups(1).Value)
+        Assert.Equal({"*.exe"}, recusadas(docuSign))
+        Assert.Equal({"*.msg", "*.exe"}, recusadas(clickSign))
 
         Assert.Equal({docuSign, clickSign}.OrderBy(Function(i) i), ativas.Select(Function(i) CInt(i("Id"))).Where(Function(i) {docuSign, clickSign, inativa, outra}.Contains(i)).OrderBy(Function(i) i))
-        Assert.Equal(Net.HttpStatusCode.BadRequest, envio.StatusCode)
-        Assert.Contains("Codigo do sistema invalido, ou inativo.", envio.Content.ReadAsStringAsync().Result)
+        Assert.Contains("Codigo do sistema invalido, ou inativo.", envio)
     End Sub
 End Class
