@@ -19,7 +19,7 @@ Public Class DocumentosDigitaisTests
                                                             Select $"{descricao} {api.Executar($"SELECT Status_env FROM Envelopes WHERE Descricao_env = '{descricao}'")}")
     End Sub
 
-    ''' <summary>DocuSign's notice of a completed envelope sets the envelope of that external number, and the signer it names (e-mail in any case), as completed; another signer stays as it was.</summary>
+    ''' <summary>DocuSign's notice of a completed envelope sets the envelope of that external number, and the signer it names (e-mail in any case), as completed; another signer stays as it was. A notice of an envelope it doesn't know is refused.</summary>
     <Fact>
     Public Sub AvisoDaDocuSignConcluiEnvelopeEAssinante()
         api.Executar("INSERT INTO Integracao (Nome_int, Descr_int, DataCad_int, Ativo_int) SELECT 'DocuSign', 'Assinatura 12100', '2099-12-12', 1 WHERE NOT EXISTS (SELECT 1 FROM Integracao WHERE Nome_int = 'DocuSign')")
@@ -34,6 +34,8 @@ Public Class DocumentosDigitaisTests
 
         Assert.Equal(2, CInt(api.Executar($"SELECT Status_env FROM Envelopes WHERE Num_env = {envelope}")))
         Assert.Equal({"Ana 2", "Beto 0"}, From nome In {"Ana", "Beto"} Select $"{nome} {api.Executar($"SELECT Status_enva FROM EnvelopesAssinaturas WHERE Nome_enva = '{nome}' AND Email_enva LIKE '%12110%'")}")
+        Dim desconhecido = api.Cliente.PostAsync("api/v1/DocumentosDigitais/DocuSignEnvelopeStatus", New StringContent("{""envelopeId"":""ENV30810"",""status"":""completed""}", Text.Encoding.UTF8, "application/json")).Result
+        Assert.Contains("Não foi possível atualizar os valores", desconhecido.Content.ReadAsStringAsync().Result)
     End Sub
 
     ''' <summary>
