@@ -6,7 +6,7 @@ Public Class DocumentosDigitaisTests
         Me.api = api
     End Sub
 
-    ''' <summary>The signing service's workflow number finds the envelope of its latest integration, whose status becomes the one sent.</summary>
+    ''' <summary>The signing service's workflow number finds the envelope of its latest integration, whose status becomes the one sent; a workflow of no envelope is refused.</summary>
     <Fact>
     Public Sub StatusDoWorkflowVaiParaOEnvelope()
         api.Executar("INSERT INTO Integracao (Nome_int, Descr_int, DataCad_int, Ativo_int) VALUES ('AssineOnLine', 'Assinatura 7000', '2099-07-07', 1)")
@@ -17,6 +17,8 @@ Public Class DocumentosDigitaisTests
 
         Assert.Equal({"Contrato 7000 2", "Outra 7000 0"}, From descricao In {"Contrato 7000", "Outra 7000"}
                                                             Select $"{descricao} {api.Executar($"SELECT Status_env FROM Envelopes WHERE Descricao_env = '{descricao}'")}")
+        Dim semEnvelope = api.Cliente.PostAsync("api/v1/DocumentosDigitais/AssineOnlineUpdateStatus", New StringContent("{""idworkflow"":30811,""lastStatus"":0,""actualStatus"":2}", Text.Encoding.UTF8, "application/json")).Result
+        Assert.Contains("não foi encontrado", semEnvelope.Content.ReadAsStringAsync().Result)
     End Sub
 
     ''' <summary>DocuSign's notice of a completed envelope sets the envelope of that external number, and the signer it names (e-mail in any case), as completed; another signer stays as it was. A notice of an envelope it doesn't know is refused.</summary>
