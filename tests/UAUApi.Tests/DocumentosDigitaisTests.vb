@@ -47,40 +47,67 @@ Public Class DocumentosDigitaisTests
     ''' </summary>
     <Fact>
     Public Sub AvisoDaClickSignConcluiEnvelopeEAssinante()
-        api.Executar("INSERT INTO Integracao (Nome_int, Descr_int, DataCad_int, Ativo_int) SELECT 'ClickSign', 'Assinatura 12140', '2099-12-13', 1 WHERE NOT EXISTS (SELECT 1 FROM Integracao WHERE Nome_int = 'ClickSign')")
-        Dim integracao = CInt(api.Executar("SELECT Num_int FROM Integracao WHERE Nome_int = 'ClickSign' AND DataCad_int = (SELECT MAX(DataCad_int) FROM Integracao WHERE Nome_int = 'ClickSign')"))
-        api.Executar($"INSERT INTO IntegracaoConfig (NumInt_intc, Configuracao_intc, Valor_intc, Ativo_intc) SELECT {integracao}, 'HMAC', 'segredo12140', 1 WHERE NOT EXISTS (SELECT 1 FROM IntegracaoConfig WHERE NumInt_intc = {integracao} AND Configuracao_intc = 'HMAC')")
-        Dim segredo = CStr(api.Executar($"SELECT Valor_intc FROM IntegracaoConfig WHERE NumInt_intc = {integracao} AND Configuracao_intc = 'HMAC'"))
+        Dim integracao = IntegracaoClickSign()
         api.Executar($"INSERT INTO Envelopes (NumInt_env, NumExterno_env, Descricao_env, Status_env, UsrCad_env, DataCad_env) VALUES ({integracao}, 'REQ12140', 'Contrato 12140', 0, 'U12140', '2024-03-01')")
         Dim envelope = CInt(api.Executar("SELECT Num_env FROM Envelopes WHERE NumExterno_env = 'REQ12140'"))
         api.Executar($"INSERT INTO EnvelopesDocs (NumEnv_envd, Nome_envd, Extensao_envd, Ordem_envd, ParametroExterno_envd) VALUES ({envelope}, 'Contrato', 'pdf', 1, 'DOC12140')")
         api.Executar($"INSERT INTO EnvelopesAssinaturas (NumEnvd_enva, Email_enva, Nome_enva, Status_enva, Ordem_enva) SELECT Num_envd, 'ana12140@doze.example', 'Ana 12140', 0, 1 FROM EnvelopesDocs WHERE NumEnv_envd = {envelope}")
         Dim corpo = "{""event"":{""name"":""close""},""document"":{""key"":""DOC12140"",""signers"":[{""request_signature_key"":""REQ12140"",""email"":""ANA12140@doze.example""}]}}"
-        Dim enviar = Function(assinatura As String, ip As String, evento As String)
-                         Dim pedido As New HttpRequestMessage(HttpMethod.Post, "api/v1/DocumentosDigitais/ClicksignEnvelopeStatus") With {.Content = New StringContent(corpo, Text.Encoding.UTF8, "application/json")}
-                         pedido.Headers.Add("Event", evento)
-                         pedido.Headers.Add("Content-Hmac", "sha256=" & assinatura)
-                         pedido.Headers.Add("X-Forwarded-For", ip)
-                         Return api.Cliente.SendAsync(pedido).Result
-                     End Function
         Dim situacao = Function() $"{api.Executar($"SELECT Status_env FROM Envelopes WHERE Num_env = {envelope}")} {api.Executar("SELECT Status_enva FROM EnvelopesAssinaturas WHERE Nome_enva = 'Ana 12140'")}"
 
-        Dim recusado = enviar(New String("0"c, 64), "54.210.30.253", "close")
+        Dim recusado = AvisarClickSign(corpo, "close", assinatura:=New String("0"c, 64))
         Assert.Equal(Net.HttpStatusCode.BadRequest, recusado.StatusCode)
         Assert.Contains("HMAC inválido!", recusado.Content.ReadAsStringAsync().Result)
+        Assert.Contains("IP inválido!", AvisarClickSign(corpo, "close", "10.0.12.140").Content.ReadAsStringAsync().Result)
+        Assert.Equal(Net.HttpStatusCode.OK, AvisarClickSign(corpo, "upload").StatusCode)
         Assert.Equal("0 0", situacao())
 
-        Using hmac As New Security.Cryptography.HMACSHA256(Text.Encoding.UTF8.GetBytes(segredo))
-            Dim certa = BitConverter.ToString(hmac.ComputeHash(Text.Encoding.UTF8.GetBytes(corpo))).Replace("-", "").ToLower()
-            Dim outroIp = enviar(certa, "10.0.12.140", "close")
-            Assert.Contains("IP inválido!", outroIp.Content.ReadAsStringAsync().Result)
-            Assert.Equal(Net.HttpStatusCode.OK, enviar(certa, "54.210.30.253", "upload").StatusCode)
-            Assert.Equal("0 0", situacao())
-            Dim aceito = enviar(certa, "54.210.30.253", "close")
-            Assert.Equal(Net.HttpStatusCode.OK, aceito.StatusCode)
-        End Using
+        Assert.Equal(Net.HttpStatusCode.OK, AvisarClickSign(corpo, "close").StatusCode)
         Assert.Equal("2 2", situacao())
     End Sub
+
+    ''' <summary>
+    ''' ClickSign's notice of a cancelled signature cancels the signer it names; the envelope is cancelled only once all its
+    ''' signers are.
+    ''' </summary>
+    <Fact>
+    Public Sub CancelamentoDaClickSignSoCancelaOEnvelopeComTodosOsAssinantes()
+        api.Executar($"INSERT INTO Envelopes (NumInt_env, NumExterno_env, Descricao_env, Status_env, UsrCad_env, DataCad_env) VALUES ({IntegracaoClickSign()}, 'REQ30820', 'Contrato 30820', 0, 'U30820', '2024-03-01')")
+        Dim envelope = CInt(api.Executar("SELECT Num_env FROM Envelopes WHERE NumExterno_env = 'REQ30820'"))
+        api.Executar($"INSERT INTO EnvelopesDocs (NumEnv_envd, Nome_envd, Extensao_envd, Ordem_envd, ParametroExterno_envd) VALUES ({envelope}, 'Contrato', 'pdf', 1, 'DOC30820')")
+        api.Executar($"INSERT INTO EnvelopesAssinaturas (NumEnvd_enva, Email_enva, Nome_enva, Status_enva, Ordem_enva) SELECT Num_envd, e.Email, e.Nome, 0, 1 FROM EnvelopesDocs, " &
+            $"(SELECT 'ana30820@doze.example' AS Email, 'Ana 30820' AS Nome UNION ALL SELECT 'rui30820@doze.example', 'Rui 30820') e WHERE NumEnv_envd = {envelope}")
+        Dim cancelar = Function(email As String) AvisarClickSign("{""event"":{""name"":""cancel""},""document"":{""key"":""DOC30820"",""signers"":[{""request_signature_key"":""REQ30820"",""email"":""" & email & """}]}}", "cancel").StatusCode
+        Dim situacao = Function() $"{api.Executar($"SELECT Status_env FROM Envelopes WHERE Num_env = {envelope}")} {api.Executar("SELECT Status_enva FROM EnvelopesAssinaturas WHERE Nome_enva = 'Ana 30820'")} {api.Executar("SELECT Status_enva FROM EnvelopesAssinaturas WHERE Nome_enva = 'Rui 30820'")}"
+
+        Assert.Equal(Net.HttpStatusCode.OK, cancelar("ana30820@doze.example"))
+        Assert.Equal("0 4 0", situacao())
+        Assert.Equal(Net.HttpStatusCode.OK, cancelar("rui30820@doze.example"))
+        Assert.Equal("4 4 4", situacao())
+    End Sub
+
+    ''' <summary>The latest ClickSign integration, put in with its HMAC secret when there is none.</summary>
+    Private Function IntegracaoClickSign() As Integer
+        api.Executar("INSERT INTO Integracao (Nome_int, Descr_int, DataCad_int, Ativo_int) SELECT 'ClickSign', 'Assinatura 12140', '2099-12-13', 1 WHERE NOT EXISTS (SELECT 1 FROM Integracao WHERE Nome_int = 'ClickSign')")
+        Dim integracao = CInt(api.Executar("SELECT Num_int FROM Integracao WHERE Nome_int = 'ClickSign' AND DataCad_int = (SELECT MAX(DataCad_int) FROM Integracao WHERE Nome_int = 'ClickSign')"))
+        api.Executar($"INSERT INTO IntegracaoConfig (NumInt_intc, Configuracao_intc, Valor_intc, Ativo_intc) SELECT {integracao}, 'HMAC', 'segredo12140', 1 WHERE NOT EXISTS (SELECT 1 FROM IntegracaoConfig WHERE NumInt_intc = {integracao} AND Configuracao_intc = 'HMAC')")
+        Return integracao
+    End Function
+
+    ''' <summary>ClickSign's notice of an event, sent from ip and signed with the integration's secret unless a signature is given.</summary>
+    Private Function AvisarClickSign(corpo As String, evento As String, Optional ip As String = "54.210.30.253", Optional assinatura As String = Nothing) As HttpResponseMessage
+        If assinatura Is Nothing Then
+            Dim segredo = CStr(api.Executar($"SELECT Valor_intc FROM IntegracaoConfig WHERE NumInt_intc = {IntegracaoClickSign()} AND Configuracao_intc = 'HMAC'"))
+            Using hmac As New Security.Cryptography.HMACSHA256(Text.Encoding.UTF8.GetBytes(segredo))
+                assinatura = BitConverter.ToString(hmac.ComputeHash(Text.Encoding.UTF8.GetBytes(corpo))).Replace("-", "").ToLower()
+            End Using
+        End If
+        Dim pedido As New HttpRequestMessage(HttpMethod.Post, "api/v1/DocumentosDigitais/ClicksignEnvelopeStatus") With {.Content = New StringContent(corpo, Text.Encoding.UTF8, "application/json")}
+        pedido.Headers.Add("Event", evento)
+        pedido.Headers.Add("Content-Hmac", "sha256=" & assinatura)
+        pedido.Headers.Add("X-Forwarded-For", ip)
+        Return api.Cliente.SendAsync(pedido).Result
+    End Function
 
     ''' <summary>
     ''' DocuSign's consent code is written into the code setting of the latest DocuSign integration, made active; while
