@@ -9,13 +9,14 @@ Public Class PessoasTests
         Me.api = api
     End Sub
 
-    ''' <summary>The quick search finds the people whose name (or e-mail, document, address) holds the term.</summary>
+    ''' <summary>The quick search finds the people whose name (or e-mail, document, address) holds the term; the LGPD audit logs each one shown, once, as consulted (0) in the API's people context (500).</summary>
     <Fact>
     Public Sub BuscaRapidaTrazAsPessoasCujoNomeContemOTermo()
         api.Executar("INSERT INTO Pessoas (Cod_pes, Nome_pes, Tipo_pes) VALUES (601, 'Ana Quintela', 0), (602, 'Bruno Lima', 0), (603, 'Carla Quintela', 1)")
 
         Dim linhas = JArray.Parse(api.Postar("Pessoas/BuscaRapidaPes", "{""valor"": ""quintela""}"))(0)("Table").Skip(1)
         Assert.Equal({"601", "603"}, linhas.Select(Function(l) CStr(l("Cod_pes"))))
+        Assert.Equal("2 601 603", api.Executar("SELECT CAST(COUNT(*) AS VARCHAR) + ' ' + CAST(MIN(CodPes_PLog) AS VARCHAR) + ' ' + CAST(MAX(CodPes_PLog) AS VARCHAR) FROM PesLogAudit WHERE CodPes_PLog IN (601, 602, 603) AND Acao_PLog = 0 AND CodClgpd_Plog = 500"))
     End Sub
 
     ''' <summary>
