@@ -86,6 +86,23 @@ Public Class DocumentosDigitaisTests
         Assert.Equal("4 4 4", situacao())
     End Sub
 
+    ''' <summary>
+    ''' A notice to a ClickSign integration with settings but no HMAC secret is refused naming the missing secret.
+    ''' </summary>
+    <Fact>
+    Public Sub AvisoDaClickSignSemSegredoHmacERecusado()
+        IntegracaoClickSign()
+        api.Executar("INSERT INTO Integracao (Nome_int, Descr_int, DataCad_int, Ativo_int) VALUES ('ClickSign', 'Sem HMAC 30830', '2099-12-31', 1)")
+        Dim integracao = CInt(api.Executar("SELECT Num_int FROM Integracao WHERE Descr_int = 'Sem HMAC 30830'"))
+        api.Executar($"INSERT INTO IntegracaoConfig (NumInt_intc, Configuracao_intc, Valor_intc, Ativo_intc) VALUES ({integracao}, 'Token', 'x30830', 1)")
+        Try
+            Assert.Contains("A chave HMAC não foi informada!", AvisarClickSign("{}", "close", assinatura:="0").Content.ReadAsStringAsync().Result)
+        Finally
+            api.Executar($"DELETE FROM IntegracaoConfig WHERE NumInt_intc = {integracao}")
+            api.Executar($"DELETE FROM Integracao WHERE Num_int = {integracao}")
+        End Try
+    End Sub
+
     ''' <summary>The latest ClickSign integration, put in with its HMAC secret when there is none.</summary>
     Private Function IntegracaoClickSign() As Integer
         api.Executar("INSERT INTO Integracao (Nome_int, Descr_int, DataCad_int, Ativo_int) SELECT 'ClickSign', 'Assinatura 12140', '2099-12-13', 1 WHERE NOT EXISTS (SELECT 1 FROM Integracao WHERE Nome_int = 'ClickSign')")

@@ -239,7 +239,7 @@ namespace Talledex.UAU.DocumentosDigitais.ClickSign
                     throw new Exception("Sem configuração definida para ClickSign!");
                 }
 
-                if (string.IsNullOrEmpty(hmacConfig.Valor_intc))
+                if (string.IsNullOrEmpty(hmacConfig?.Valor_intc))
                 { 
                     throw new ArgumentNullException("A chave HMAC não foi informada!");
                 }
