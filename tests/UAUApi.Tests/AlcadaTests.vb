@@ -16,4 +16,18 @@ Public Class AlcadaTests
             Assert.Equal(CDbl(caso(1)), CDbl(resposta))
         Next
     End Sub
+
+    ''' <summary>
+    ''' The work's own limit is taken before the company-wide one; with no limit stored, a fine discount on
+    ''' standalone slips (24) is refused with 100 as the limit, and a receipt discount (22) with a value limit
+    ''' compares the amount itself.
+    ''' </summary>
+    <Fact>
+    Public Sub AlcadaDaObraAntesDaEmpresaESemLimiteCadastrado()
+        api.Executar("INSERT INTO Alcada (Empresa_alc, Login_alc, Tipo_alc, Valor_alc, Obra_alc, TipoValor_alc) VALUES (31200, 'U31200', 18, 250, NULL, NULL), (31200, 'U31200', 18, 100, 'O3120', NULL), (31200, 'U31200', 22, 50, NULL, 1)")
+        Dim validar = Function(tipo As Integer, valor As Integer, obra As String) CDbl(api.Postar("Alcada/ValidaValorDesconto",
+            $"{{""i_empresa"":31200,""slogin_usr"":""U31200"",""tp_alcada"":{tipo},""dvlr_informado"":{valor},""sObra"":""{obra}""}}"))
+
+        Assert.Equal({100.0, 100.0, 50.0, 0.0}, {validar(18, 150, "O3120"), validar(24, 1, ""), validar(22, 60, ""), validar(22, 40, "")})
+    End Sub
 End Class

@@ -36,4 +36,19 @@ Public Class BancoHorasTests
 
         Assert.StartsWith("Funcionário : 7500 - ANA DO BANCO" & vbCrLf & "Mês folha : 05/2024", resposta.Content.ReadAsStringAsync().Result)
     End Sub
+
+    ''' <summary>
+    ''' A batch with no company, no work and no registration is refused with the three reasons; one whose hours are
+    ''' not HH:mm is refused for its format.
+    ''' </summary>
+    <Fact>
+    Public Sub LoteSemEmpresaObraEMatriculaOuComHoraMalFormada()
+        Dim lancar = Function(empresa As Integer, obra As String, horas As String) api.Cliente.PostAsync("api/v1/BancoHoras/LancarBancoHorasFuncionario", New StringContent(
+            $"{{""ListaBancoHoras"":[{{""Empresa"":{empresa},""Obra"":""{obra}"",""Tipo"":0,""Matricula"":{If(empresa = 0, 0, 31200)},""MesFolha"":""01/05/2024""," &
+            $"""HorasMinutosLanc"":""{horas}"",""DataLancamento"":""2024-05-10T08:00:00""}}]}}", Text.Encoding.UTF8, "application/json")).Result.Content.ReadAsStringAsync().Result
+
+        Assert.Equal({"O código da empresa deve ser maior que zero.", "O código da obra deve ser informado.", "O código da matrícula deve ser maior que zero."},
+                     lancar(0, "", "02:30").Split({vbCrLf}, StringSplitOptions.RemoveEmptyEntries))
+        Assert.StartsWith("Formato inválido para lançamento de horas.", lancar(31200, "BH312", "2:5"))
+    End Sub
 End Class

@@ -43,4 +43,15 @@ Public Class EmpresaTests
         Assert.Contains(10002, ativas)
         Assert.DoesNotContain(10003, ativas)
     End Sub
+
+    ''' <summary>A company's code and a CNPJ pattern filter together, either one matching.</summary>
+    <Fact>
+    Public Sub DadosBasicosPorCodigoOuCnpj()
+        api.Executar("INSERT INTO Empresas (Codigo_emp, Desc_emp, CGC_emp) VALUES (31200, 'Alfa 31200', '31200000000100'), (31201, 'Beta 31201', '31201000000100'), (31202, 'Gama 31202', '31202000000100')")
+        api.Executar("INSERT INTO EmpRH (Empresa_erh, CodNatJur_erh) VALUES (31200, '2062'), (31201, '2062'), (31202, '2062')")
+
+        Dim empresas = JArray.Parse(api.Postar("Empresa/ConsultarDadosBasicosEmpresasPorFiltro", "{""Empresa"":31200,""Cnpj"":""31201%"",""LimitarRetornoEm"":10}"))
+
+        Assert.Equal({31200, 31201}, empresas.Select(Function(e) CInt(e("Codigo"))).OrderBy(Function(c) c))
+    End Sub
 End Class

@@ -33,4 +33,13 @@ Public Class EventosTests
         Assert.Equal({"venda"}, chaves)
         Assert.Equal({"12002|OB120|3"}, eventos.Select(Function(e) $"{e("Empresa")}|{e("Obra")}|{e("Venda")}"))
     End Sub
+
+    ''' <summary>A key other than the sales key is refused as unavailable.</summary>
+    <Fact>
+    Public Sub ChaveQueNaoEVendaRecusada()
+        Dim resposta = api.Cliente.PostAsync("api/v1/Eventos/ConsultarLogEventos", New StringContent("{""Chave"":""Pessoa"",""DataInicial"":""1970-07-01"",""DataFinal"":""1970-07-31""}", Text.Encoding.UTF8, "application/json")).Result
+
+        Assert.Equal(Net.HttpStatusCode.BadRequest, resposta.StatusCode)
+        Assert.Contains("Chave indisponível.", resposta.Content.ReadAsStringAsync().Result)
+    End Sub
 End Class

@@ -29,4 +29,14 @@ Public Class UnidadeTests
         Assert.Equal({"V1201", "V1202", "V1203"}, todas.Select(Function(u) CStr(u("Cod_Un"))).Where(Function(u) u.StartsWith("V12")).OrderBy(Function(u) u))
         Assert.Equal({"V1201 Metro 12", "V1203 Metro cubico 12"}, doTipo.Select(Function(u) CStr(u("Cod_Un")) & " " & CStr(u("Descricao_Un"))).Where(Function(u) u.StartsWith("V12")).OrderBy(Function(u) u))
     End Sub
+
+    ''' <summary>Units asked for a list of supplies without the supply column come once each, though two supplies share one.</summary>
+    <Fact>
+    Public Sub UnidadesDeVariosInsumosSemAColunaDoInsumo()
+        api.Executar("INSERT INTO Unidade (Cod_Un, Descricao_Un) VALUES ('U3120', 'Saco 31200'), ('U3121', 'Litro 31200')")
+        api.Executar("INSERT INTO UnidInsumoGeral (CodIns_UnIns, CodUn_UnIns, Padrao_UnIns) VALUES ('I31200', 'U3120', 1), ('I31201', 'U3120', 1), ('I31201', 'U3121', 0)")
+
+        Dim linhas = JArray.Parse(api.Postar("Unidade/ConsultarUnidadePorInsumo", "{""codigo_insumo"":""'I31200','I31201'"",""colunacodigo_insumo"":false}"))(0)("Unidade").Skip(1)
+        Assert.Equal({"U3120", "U3121"}, linhas.Select(Function(l) CStr(l("Cod_Un"))).OrderBy(Function(u) u))
+    End Sub
 End Class
