@@ -322,7 +322,7 @@ Public Class GerMarcaModelo
                 ' Sub-items are found by code prefix: the pattern is the given code, then a dot,
                 ' then the LIKE wildcard. A child code extends its parent with a dotted segment,
                 ' so "01" covers "01.02" and "01.02.03" but not "010".
-                .Where.Codigo_marc.Value = String.Format("'{0}.%'", codigoMarca)
+                .Where.Codigo_marc.Value = String.Format("{0}.%", codigoMarca)
                 .Query.Load()
             End With
             Return marcaModelo

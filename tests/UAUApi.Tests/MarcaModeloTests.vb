@@ -29,4 +29,25 @@ Public Class MarcaModeloTests
 
         Assert.Equal(0, CInt(api.Executar("SELECT COUNT(*) FROM MarcaModelo WHERE Codigo_marc = 'M11000'")))
     End Sub
+
+    ''' <summary>
+    ''' A brand with no description is not saved and the answer says so; a brand linked to an asset, or with a
+    ''' sub-item (a code under it after a dot), is not deleted and the answer lists the links.
+    ''' </summary>
+    <Fact>
+    Public Sub MarcaSemDescricaoOuComVinculosRecusada()
+        Dim semDescricao = api.Postar("MarcaModelo/GravarMarca", "{""tipo_operacao"":8,""dados_marca"":{""codigo_marc"":""M31200"",""desc_marc"":""""}}")
+        api.Executar("INSERT INTO MarcaModelo (Codigo_marc, Desc_marc) VALUES ('M31201', 'Scania'), ('M31202', 'Iveco'), ('M31202.1', 'Iveco Daily')")
+        api.Executar("INSERT INTO Patrimonio (Empresa_Pat, Obra_Pat, CodIns_Pat, CodPat_Pat, CodMarca_Pat) VALUES (31201, 'P3120', 'I31201', 'PAT31201', 'M31201')")
+        Dim excluir = Function(marca As String) api.Cliente.PostAsync("api/v1/MarcaModelo/ExcluirMarca", New StringContent($"{{""codigo_marca"":""{marca}""}}", Text.Encoding.UTF8, "application/json")).Result
+
+        Assert.Equal("""O campo 'Descrição' deve ser informado. Verifique!""", semDescricao)
+        Assert.Equal(0, CInt(api.Executar("SELECT COUNT(*) FROM MarcaModelo WHERE Codigo_marc = 'M31200'")))
+        For Each caso In {({"M31201", "Empresa: 31201, Obra: P3120, Insumo: I31201, Patrimônio:PAT31201"}), ({"M31202", "Código: M31202.1, Descrição: Iveco Daily"})}
+            Dim resposta = excluir(caso(0))
+            Assert.Equal(Net.HttpStatusCode.BadRequest, resposta.StatusCode)
+            Assert.EndsWith(caso(1), resposta.Content.ReadAsStringAsync().Result)
+        Next
+        Assert.Equal(3, CInt(api.Executar("SELECT COUNT(*) FROM MarcaModelo WHERE Codigo_marc LIKE 'M3120%'")))
+    End Sub
 End Class
