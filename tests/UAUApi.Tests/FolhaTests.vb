@@ -40,4 +40,24 @@ Public Class FolhaTests
         Assert.Equal("", resposta)
         Assert.Equal("AL2 2024-05-01 10", CStr(api.Executar("SELECT Obra_CapRhAloc + ' ' + CONVERT(VARCHAR(10), DataFolha_CapRhAloc, 120) + ' ' + CAST(CAST(Qtde_CapRhAloc AS INT) AS VARCHAR(5)) FROM CapRhAlocacao WHERE NumCapRh_CapRhAloc = 12001")))
     End Sub
+
+    ''' <summary>
+    ''' Month movements refused each with its reason: a company that does not exist; an apportionment to a company and
+    ''' a work that do not exist.
+    ''' </summary>
+    <Fact>
+    Public Sub MovimentacaoRecusadaPorEmpresaOuRateioInexistente()
+        api.Permitir("FLFICHAREG")
+        api.Executar("INSERT INTO Empresas (Codigo_emp, Desc_emp) VALUES (31200, 'Folha 31200')")
+        api.Executar("INSERT INTO Obras (Empresa_obr, Cod_obr, Descr_obr) VALUES (31200, 'F3120', 'Sede')")
+        api.Executar("INSERT INTO ObrUsr (Emp_uo, Obr_uo, Usr_uo) VALUES (31200, 'F3120', '')")
+        api.Executar("INSERT INTO CapacitacaoRH (Num_CapRH, CodPes_CapRH, Empresa_CapRH, Obra_CapRH, MatFunc_CapRH, TipoSal_CapRh) VALUES (31200, 31200, 31200, 'F3120', '31200', 1)")
+        Dim item = Function(empresa As Integer, rateio As Integer, obra As String) $"{{""CodEmpresaLotacao"":{empresa},""Matricula"":""31200"",""CodigoRubrica"":31299,""MesFolha"":""2024-05-01"",""CodEmpresaRateio"":{rateio},""CodObraRateio"":""{obra}"",""Proporcao"":50}}"
+
+        Dim recusas = JArray.Parse(api.Postar("Folha/GravarMovimentacaoMensalObra", $"{{""ListaMovimentacaoObra"":[{item(31299, 31200, "F3120")},{item(31200, 31201, "F3121")}]}}"))
+
+        Assert.Equal({"31299 Empresa não encontrada", "31200 Empresa de rateio 31201 informada não encontrada.|Obra de rateio informada F3121 não encontrada."},
+                     recusas.Select(Function(r) $"{r("CodEmpresaLotacao")} {String.Join("|", r("Motivo")).Replace(vbCrLf, "|")}"))
+        Assert.Equal(0, CInt(api.Executar("SELECT COUNT(*) FROM MovFuncObra WHERE Empresa_MovFObra IN (31200, 31299)")))
+    End Sub
 End Class
