@@ -70,4 +70,13 @@ Public Class ContabilTests
         Assert.Equal({"13001 Inativa 1"}, nossas(api.Postar("Contabil/ListarCategMovFinanPorStatus", "{""Status"":1}")))
         Assert.Equal({"13000 Ativa 0", "13001 Inativa 1"}, nossas(api.Postar("Contabil/ListarCategMovFinanPorStatus", "{""Status"":2}")))
     End Sub
+
+    ''' <summary>Entry types to leave out that are not numbers are refused.</summary>
+    <Fact>
+    Public Sub SaldoDeContasComTipoNaoNumericoRecusado()
+        Dim resposta = api.Cliente.PostAsync("api/v1/Contabil/ConsultarSaldoDeContas", New StringContent("{""Empresa"":31200,""MesAno"":""2024-03-01"",""Tipo"":""9,x""}", Text.Encoding.UTF8, "application/json")).Result
+
+        Assert.Equal(Net.HttpStatusCode.BadRequest, resposta.StatusCode)
+        Assert.Contains("Valor no parâmetro -tipo- está incorreto ou inconsistente!", resposta.Content.ReadAsStringAsync().Result)
+    End Sub
 End Class

@@ -82,4 +82,13 @@ Public Class FinanceiroTests
 
         Assert.Equal({"05 Remessa 3", "30 Remessa 1"}, config.Select(Function(c) $"{c("FormaPagamento")} {c("TipoEmissaoPadrao")} {c("TipoPagamento")}"))
     End Sub
+
+    ''' <summary>The catalogue's payment forms of a group with no bank asked come from every bank that has forms of that group.</summary>
+    <Fact>
+    Public Sub FormasDePagamentoDoGrupoSemBanco()
+        Dim formas = JArray.Parse(api.Postar("Financeiro/ConsultarFormasPagamento", "{""CodigoTipo"":2}"))
+
+        Assert.All(formas, Sub(f) Assert.Equal(2, CInt(f("Tipo"))))
+        Assert.Equal({"246", "748", "21", "70", "77"}, formas.Select(Function(f) CStr(f("Banco"))).Distinct())
+    End Sub
 End Class

@@ -70,4 +70,25 @@ Public Class ProcessoPagamentoTests
 
         Assert.Equal({"1 DV", "2 Q"}, From numero In {1, 2} Select $"{numero} {api.Executar($"SELECT Conf_Proc FROM Parc_Proc WHERE Empresa_proc = 16020 AND NumParc_Proc = {numero}")}")
     End Sub
+
+    ''' <summary>
+    ''' An approval is refused with its reason when the approval value is none of 0, 1, 2; when the installment does not
+    ''' exist; and when the installment is already paid or sent to the bank (status 2). Nothing is recorded.
+    ''' </summary>
+    <Fact>
+    Public Sub AprovacaoRecusadaPorValorParcelaInexistenteOuPaga()
+        api.Permitir("FICHEQUEEMISSAO")
+        api.Executar("INSERT INTO Parc_Proc (Empresa_proc, Obra_Proc, Num_Proc, NumParc_Proc, StatusParc_proc, ValorParc_Proc, ConfEmissao_Proc) VALUES (31200, 'P3120', 1, 1, 0, 100, 0), (31200, 'P3120', 1, 2, 2, 100, 0)")
+        Dim aprovar = Function(parcela As Integer, aprovacao As Integer) api.Cliente.PostAsync("api/v1/ProcessoPagamento/AprovarProcesso", New StringContent(
+            $"{{""cod_empresa"":31200,""cod_obra"":""P3120"",""numero_processo"":""1"",""numero_parcela"":""{parcela}"",""tipo_processo"":0,""aprovaro_processo"":{aprovacao},""login_usuario"":""ANA""}}",
+            Text.Encoding.UTF8, "application/json")).Result
+        Dim respostas = {aprovar(1, 5), aprovar(3, 1), aprovar(2, 1)}
+
+        Assert.All(respostas, Sub(r) Assert.Equal(Net.HttpStatusCode.BadRequest, r.StatusCode))
+        Assert.Equal({"O parâmetro 'aprovar_processo' só receberá os valores [0 - Não], [1 - Sim] ou [2 - Reprovado].",
+                     "O processo: 1 da empresa: 31200 obra: P3120 selecionado já foi atualizado por outro usuário ou outro processo do UAU.",
+                     "O processo: 1 da empresa: 31200 obra: P3120 selecionado já está pago ou enviado ao banco. Não é possível alterar a aprovação."},
+                     respostas.Select(Function(r) r.Content.ReadAsStringAsync().Result))
+        Assert.Equal(0, CInt(api.Executar("SELECT COUNT(*) FROM AprovEmissao WHERE Empresa_apv = 31200")))
+    End Sub
 End Class
