@@ -76,4 +76,38 @@ Public Class DocumentosDigitaisIntegracaoTests
         Assert.Equal({docuSign, clickSign}.OrderBy(Function(i) i), ativas.Select(Function(i) CInt(i("Id"))).Where(Function(i) {docuSign, clickSign, inativa, outra}.Contains(i)).OrderBy(Function(i) i))
         Assert.Contains("Codigo do sistema invalido, ou inativo.", envio)
     End Sub
+
+    ''' <summary>
+    ''' With the API and a signing service set up, an envelope sent with no people or with no documents is refused with
+    ''' that reason, and an envelope looked up with no external code is refused.
+    ''' </summary>
+    <Fact>
+    Public Sub EnvioSemPessoasOuDocumentosEConsultaSemCodigoRecusados()
+        api.Executar("INSERT INTO Integracao (Nome_int, Descr_int, DataCad_int, Ativo_int) SELECT 'UauApi', 'API 31200', '2024-01-01', 1 WHERE NOT EXISTS (SELECT 1 FROM Integracao WHERE Nome_int = 'UauApi')")
+        api.Executar("INSERT INTO Integracao (Nome_int, Descr_int, DataCad_int, Ativo_int) SELECT 'DocumentosDigitais', 'Documentos 31200', '2024-01-01', 1 WHERE NOT EXISTS (SELECT 1 FROM Integracao WHERE Nome_int = 'DocumentosDigitais')")
+        api.Executar("INSERT INTO IntegracaoConfig (NumInt_intc, Configuracao_intc, Valor_intc, Ativo_intc) SELECT MIN(Num_int), 'NameViewAtiva', 'DocuSign', 1 FROM Integracao WHERE Nome_int = 'DocumentosDigitais' " &
+            "AND NOT EXISTS (SELECT 1 FROM IntegracaoConfig INNER JOIN Integracao ON Num_int = NumInt_intc WHERE Nome_int = 'DocumentosDigitais' AND Configuracao_intc = 'NameViewAtiva')")
+        Dim pessoas = "[{""Email_enva"":""ana31200@doze.example"",""Nome_enva"":""Ana"",""Ordem_enva"":1}]", documentos = "[{""DocumentoBase64_envd"":""QUJD"",""Extensao_envd"":""*.pdf"",""Nome_envd"":""Contrato"",""Ordem_envd"":1}]"
+        Dim recusa = Function(rota As String, json As String) api.Cliente.PostAsync("api/v1/DocumentosDigitais/" & rota, New StringContent(json, Text.Encoding.UTF8, "application/json")).Result
+
+        For Each caso In {(recusa("EnviarEnvelopeDeDocumento", $"{{""CodigoDoSistema"":1,""ListaDePessoas"":[],""ListaDeDocumentos"":{documentos}}}"), "Lista de pessoas está vazia"),
+                          (recusa("EnviarEnvelopeDeDocumento", $"{{""CodigoDoSistema"":1,""ListaDePessoas"":{pessoas},""ListaDeDocumentos"":[]}}"), "Lista de documentos está vazia"),
+                          (recusa("ConsultarEnvelopeDocumentosCodigoExterno", "{""EnvelopeId"":""""}"), "O codigo do envelope nao pode estar vazio.")}
+            Assert.Equal(Net.HttpStatusCode.BadRequest, caso.Item1.StatusCode)
+            Assert.Contains(caso.Item2, caso.Item1.Content.ReadAsStringAsync().Result)
+        Next
+    End Sub
+
+    ''' <summary>The documents sent, asked with no envelope number (0), are those of every envelope.</summary>
+    <Fact>
+    Public Sub DocumentosEnviadosSemNumeroSaoDeTodosOsEnvelopes()
+        api.Executar("INSERT INTO Integracao (Nome_int, Descr_int, DataCad_int, Ativo_int) SELECT 'DocuSign', 'Assinatura 12100', '2099-12-12', 1 WHERE NOT EXISTS (SELECT 1 FROM Integracao WHERE Nome_int = 'DocuSign')")
+        api.Executar("INSERT INTO Envelopes (NumInt_env, NumExterno_env, Descricao_env, Status_env, UsrCad_env, DataCad_env) SELECT MIN(Num_int), 'EXT31200', 'Envelope 31200', 0, 'U31200', '2024-03-01' FROM Integracao WHERE Nome_int = 'DocuSign' " &
+                     "UNION ALL SELECT MIN(Num_int), 'EXT31201', 'Envelope 31201', 0, 'U31200', '2024-03-01' FROM Integracao WHERE Nome_int = 'DocuSign'")
+        api.Executar("INSERT INTO EnvelopesDocs (NumEnv_envd, Nome_envd, Extensao_envd, Ordem_envd) SELECT Num_env, 'Doc ' + NumExterno_env, '*.pdf', 1 FROM Envelopes WHERE NumExterno_env IN ('EXT31200', 'EXT31201')")
+
+        Dim documentos = JArray.Parse(api.Postar("DocumentosDigitais/ConsultarDocumentosEnviados", "{""NumeroDoEnvelope"":0}"))
+
+        Assert.Equal({"Doc EXT31200", "Doc EXT31201"}, documentos.Select(Function(d) CStr(d("Nome_envd"))).Where(Function(n) n.StartsWith("Doc EXT3120")).OrderBy(Function(n) n))
+    End Sub
 End Class
