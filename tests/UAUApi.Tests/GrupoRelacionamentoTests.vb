@@ -31,4 +31,13 @@ Public Class GrupoRelacionamentoTests
         Assert.Equal({12041, 12042, 12043}, linhas("ConsultarAgrupRelacionamentoPorGrupo").Select(Function(l) CInt(l("NumRlc_agr"))).OrderBy(Function(n) n))
         Assert.Equal({"12041 Visita 12041", "12042 Ligacao 12042"}, linhas("ConsultarRelacionamentoPorGrupo").Select(Function(l) $"{l("Num_rlc")} {l("Descr_rlc")}").OrderBy(Function(l) l))
     End Sub
+
+    ''' <summary>All relationship groups (status 2), with no description asked, come active and inactive.</summary>
+    <Fact>
+    Public Sub TodosOsGruposSemDescricao()
+        api.Executar("INSERT INTO GrupoRelacionamento (Num_grlc, Descr_grlc, AtInat_grlc) VALUES (31200, 'Grupo 31200', 0), (31201, 'Grupo 31201', 1)")
+
+        Dim tabela = CType(JArray.Parse(api.Postar("GrupoRelacionamento/ConsultarGrupoRelacionamento", "{""enumatinatgrupo_rel"":2,""descricao"":""""}"))(0), JObject)
+        Assert.Equal({31200, 31201}, tabela.Properties().First().Value.Skip(1).Select(Function(l) CInt(l("Num_grlc"))).Where(Function(n) n \ 100 = 312))
+    End Sub
 End Class
