@@ -51,4 +51,16 @@ Public Class BancoHorasTests
                      lancar(0, "", "02:30").Split({vbCrLf}, StringSplitOptions.RemoveEmptyEntries))
         Assert.StartsWith("Formato inválido para lançamento de horas.", lancar(31200, "BH312", "2:5"))
     End Sub
+
+    ''' <summary>An entry of a registration with no employee is refused for having no employee, the answer without an employee line.</summary>
+    <Fact>
+    Public Sub LancamentoDeMatriculaSemFuncionarioRecusado()
+        api.Permitir("FLMOVBANCOHORA")
+
+        Dim resposta = api.Cliente.PostAsync("api/v1/BancoHoras/LancarBancoHorasFuncionario", New StringContent("{""ListaBancoHoras"":[{""Empresa"":31200,""Obra"":""BH312"",""Tipo"":1,""Matricula"":31299," &
+            """MesFolha"":""01/05/2024"",""HorasMinutosLanc"":""02:30"",""DataLancamento"":""2024-05-20T08:00:00""}]}", Text.Encoding.UTF8, "application/json")).Result
+
+        Assert.Equal(Net.HttpStatusCode.BadRequest, resposta.StatusCode)
+        Assert.Equal("Mês folha : 05/2024" & vbCrLf & "- O funcionário '0' cujo a matrícula '31299' deve estar relacionado ao banco de horas.", resposta.Content.ReadAsStringAsync().Result)
+    End Sub
 End Class
