@@ -79,4 +79,15 @@ Public Class ContabilTests
         Assert.Equal(Net.HttpStatusCode.BadRequest, resposta.StatusCode)
         Assert.Contains("Valor no parâmetro -tipo- está incorreto ou inconsistente!", resposta.Content.ReadAsStringAsync().Result)
     End Sub
+
+    ''' <summary>The societary entries count in the balances too, each kind of book by its own rows, and a type asked to be left out is left out of them as well.</summary>
+    <Fact>
+    Public Sub SaldoDeContasComLancamentosSocietarios()
+        api.Executar("INSERT INTO LancFiscal (Empresa_lf, Num_lf, Conta_lf, Acao_lf, Valor_lf, MesFisc_lf, Ano_lf, Tipo_lf) VALUES (31200, 1, '1.1', 'D', 10, '2024-03-01', 2024, 1)")
+        api.Executar("INSERT INTO LancSocietario (Empresa_ls, Num_ls, Conta_ls, Acao_ls, ValLanc_ls, MesFisc_ls, Ano_ls, Tipo_ls) VALUES (31200, 1, '2.1', 'C', 7, '2024-02-01', 2024, 1), (31200, 2, '2.1', 'D', 4, '2024-02-01', 2024, 1), (31200, 3, '2.1', 'C', 90, '2024-02-01', 2024, 9)")
+
+        Dim saldos = JArray.Parse(api.Postar("Contabil/ConsultarSaldoDeContas", "{""Empresa"":31200,""MesAno"":""2024-03-01"",""Tipo"":""9""}"))
+        Assert.Equal({"1.1 D 10 03/2024", "2.1 C 7 02/2024", "2.1 D 4 02/2024"}, saldos.Select(
+            Function(s) $"{s("Conta")} {s("CreditoDebito")} {CDec(s("Valor"))} {CDate(s("Mes")):MM/yyyy}").OrderBy(Function(s) s))
+    End Sub
 End Class
