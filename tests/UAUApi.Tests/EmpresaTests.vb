@@ -54,4 +54,19 @@ Public Class EmpresaTests
 
         Assert.Equal({31200, 31201}, empresas.Select(Function(e) CInt(e("Codigo"))).OrderBy(Function(c) c))
     End Sub
+
+    ''' <summary>
+    ''' The companies of a user leave company 0 out, though the user has works in it; a company's setting is read from
+    ''' its company-wide row only (type 0), so one stored for a work alone answers empty.
+    ''' </summary>
+    <Fact>
+    Public Sub EmpresasDoUsuarioSemAZeroEConfiguracaoSoDaEmpresa()
+        api.Executar("INSERT INTO Empresas (Codigo_emp, Desc_emp) SELECT 0, 'Modelo' WHERE NOT EXISTS (SELECT 1 FROM Empresas WHERE Codigo_emp = 0)")
+        api.Executar("INSERT INTO Empresas (Codigo_emp, Desc_emp) VALUES (31203, 'Construtora 31203')")
+        api.Executar("INSERT INTO ObrUsr (Usr_uo, Emp_uo, Obr_uo) VALUES ('U31203', 0, 'E3120'), ('U31203', 31203, 'E3120')")
+        api.Executar("INSERT INTO ConfigEmpresas (CodEmp_cfg, Tipo_cfg, CodTipo_cfg, Configuracao_cfg, Valor_cfg) VALUES (31203, 1, 7, 'WPrazo', '9')")
+
+        Assert.Equal({31203}, Linhas(api.Postar("Empresa/ConsultarEmpresasPorUsuario", "{""usuario_logado"":""U31203""}")).Select(Function(l) CInt(l("Codigo_emp"))))
+        Assert.Equal("""""", api.Postar("Empresa/ConsultarConfigEmpresa", "{""empresa"":31203,""config"":""WPrazo""}"))
+    End Sub
 End Class
