@@ -50,4 +50,15 @@ Public Class MarcaModeloTests
         Next
         Assert.Equal(3, CInt(api.Executar("SELECT COUNT(*) FROM MarcaModelo WHERE Codigo_marc LIKE 'M3120%'")))
     End Sub
+
+    ''' <summary>A brand asked by code (0) is that code alone, not the codes under it; all brands (2) hold both.</summary>
+    <Fact>
+    Public Sub MarcasPorCodigoETodas()
+        api.Executar("INSERT INTO MarcaModelo (Codigo_marc, Desc_marc) VALUES ('M31203', 'Fiat 31203'), ('M31203.1', 'Fiat Strada 31203')")
+        Dim codigos = Function(tipo As Integer) JArray.Parse(api.Postar("MarcaModelo/ConsultarMarcas", $"{{""tipo_consulta"":{tipo},""filtro"":""M31203""}}"))(0)("MyTable").Skip(1).
+            Select(Function(l) CStr(l("Codigo_marc"))).Where(Function(c) c.StartsWith("M31203"))
+
+        Assert.Equal({"M31203"}, codigos(0))
+        Assert.Equal({"M31203", "M31203.1"}, codigos(2).OrderBy(Function(c) c))
+    End Sub
 End Class

@@ -55,4 +55,10 @@ Public Class ObrasTests
 
         Assert.Equal({"2024-01-01", "2024-02-01", "2024-03-01"}, meses.Select(Function(m) CDate(m).ToString("yyyy-MM-dd")))
     End Sub
+
+    ''' <summary>A work that does not exist has no open months.</summary>
+    <Fact>
+    Public Sub ObraInexistenteSemMesesAbertos()
+        Assert.Empty(JArray.Parse(api.Postar("Obras/ObterMesesAbertosPorEmpresaObra", "{""empresaObra"":""31200|OX312""}")))
+    End Sub
 End Class
