@@ -91,4 +91,23 @@ Public Class ProcessoPagamentoTests
                      respostas.Select(Function(r) r.Content.ReadAsStringAsync().Result))
         Assert.Equal(0, CInt(api.Executar("SELECT COUNT(*) FROM AprovEmissao WHERE Empresa_apv = 31200")))
     End Sub
+
+    ''' <summary>
+    ''' The open installments of the period filtered by department with those to approve only (an installment whose value
+    ''' is approved, V, left out), and by a range of values to pay.
+    ''' </summary>
+    <Fact>
+    Public Sub ParcelasPorDepartamentoAAprovarEFaixaDeValor()
+        api.Executar("INSERT INTO Empresas (Codigo_emp, Desc_emp) VALUES (31204, 'Trinta e um mil')")
+        api.Executar("INSERT INTO Obras (Empresa_obr, Cod_obr, Descr_obr, Status_obr) VALUES (31204, 'P3124', 'Torre', 0)")
+        api.Executar("INSERT INTO Dados_Proc (Empresa_proc, Obra_Proc, Num_Proc, TipoDoc_Proc, Contrato_Proc) VALUES (31204, 'P3124', 1, 1, 0), (31204, 'P3124', 2, 1, 0), (31204, 'P3124', 3, 1, 0)")
+        api.Executar("INSERT INTO DadosProcParam (Empresa_ProcPar, Obra_ProcPar, NumProc_ProcPar, CodDepartamento_ProcPar) VALUES (31204, 'P3124', 1, 'D1'), (31204, 'P3124', 2, 'D1'), (31204, 'P3124', 3, 'D2')")
+        api.Executar("INSERT INTO Parc_Proc (Empresa_proc, Obra_Proc, Num_Proc, NumParc_Proc, StatusParc_proc, DtPagParc_Proc, ValorParc_Proc, AcrescParc_Proc, DescParc_Proc, Conf_Proc) VALUES " &
+                     "(31204, 'P3124', 1, 1, 0, '2024-06-10', 1000, 0, 0, 'D'), (31204, 'P3124', 2, 1, 0, '2024-06-10', 200, 0, 0, 'DV'), (31204, 'P3124', 3, 1, 0, '2024-06-10', 500, 0, 0, '')")
+        Dim processos = Function(filtro As String) JArray.Parse(api.Postar("ProcessoPagamento/ConsultarProcessosPagamento", "{""empresa_obra"":""31204|P3124"",""periodo_inicio"":""2024-06-01""," &
+            """periodo_fim"":""2024-06-30""," & filtro & "}"))(0)("MyTable").Skip(1).Select(Function(l) CInt(l("Num_Proc")))
+
+        Assert.Equal({1}, processos("""codigo_departamento"":""D1"",""mostrarprocessospagamento_a_aprovar"":true"))
+        Assert.Equal({3}, processos("""codigo_departamento"":"""",""valor_inicial"":300,""valor_final"":800"))
+    End Sub
 End Class
