@@ -110,4 +110,26 @@ Public Class ProcessoPagamentoTests
         Assert.Equal({1}, processos("""codigo_departamento"":""D1"",""mostrarprocessospagamento_a_aprovar"":true"))
         Assert.Equal({3}, processos("""codigo_departamento"":"""",""valor_inicial"":300,""valor_final"":800"))
     End Sub
+
+    ''' <summary>
+    ''' Installments whose value approval is refused are answered as not confirmed with the reason and keep their mark: one
+    ''' already confirmed for emission, and one above the user's value-approval limit (14).
+    ''' </summary>
+    <Fact>
+    Public Sub ValorDeParcelaConfirmadaOuAcimaDaAlcadaNaoEAprovado()
+        api.Permitir("FIV")
+        api.Executar("INSERT INTO Empresas (Codigo_emp, Desc_emp) VALUES (31205, 'Empresa 31205')")
+        api.Executar("INSERT INTO Alcada (Empresa_alc, Login_alc, Tipo_alc, Valor_alc) VALUES (31205, '', 14, 500)")
+        api.Executar("INSERT INTO Dados_Proc (Empresa_proc, Obra_Proc, Num_Proc, TipoDoc_Proc, Contrato_Proc) VALUES (31205, 'V3120', 1, 1, 0)")
+        api.Executar("INSERT INTO Parc_Proc (Empresa_proc, Obra_Proc, Num_Proc, NumParc_Proc, StatusParc_proc, ValorParc_Proc, AcrescParc_Proc, DescParc_Proc, Conf_Proc) VALUES " &
+                     "(31205, 'V3120', 1, 1, 1, 100, 0, 0, 'D'), (31205, 'V3120', 1, 2, 0, 1000, 0, 0, 'D')")
+        Dim parcela = Function(numero As Integer) New With {.codigoEmpresaValue = 31205, .codigoObraValue = "V3120", .numeroProcessoValue = 1,
+            .numeroParcelaValue = numero, .confirmarAprovacaoValue = True, .codigoDepartamentoValue = ""}
+
+        Dim recusas = JArray.Parse(api.Postar("ProcessoPagamento/AlterarProcessoPagamentoV", Newtonsoft.Json.JsonConvert.SerializeObject(New With {.processospagamentos_a_aprovar = {parcela(1), parcela(2)}})))
+
+        Assert.Equal("Processo já confirmado para emissão de pagamento. Não poderá alterar DVQ.", CStr(recusas(0)("mensagemInconsistencia")))
+        Assert.EndsWith("Valor permitido no controle de alçada é inferior ao valor do Processo.", CStr(recusas(1)("mensagemInconsistencia")))
+        Assert.Equal("D|D", api.Executar("SELECT MIN(Conf_Proc) + '|' + MAX(Conf_Proc) FROM Parc_Proc WHERE Empresa_proc = 31205"))
+    End Sub
 End Class

@@ -65,9 +65,7 @@ Namespace ProcessoPagamento
                             retornoProcQueNãoForamConfirmados.mensagemInconsistencia = GerProcessoPagamento.MensagemDeValidacao
 
                             processosNaoConfirmados.Add(retornoProcQueNãoForamConfirmados)
-                        End If
-
-                        If processo.confirmarAprovacaoValue = True Then
+                        ElseIf processo.confirmarAprovacaoValue = True Then
                             Call GerProcessoPagamento.AprovarPermissaoDvqValor(usuarioLogado, processo.codigoEmpresaValue, processo.codigoObraValue, processo.numeroProcessoValue, processo.numeroParcelaValue)
                         Else
                             Call GerProcessoPagamento.DesaprovarPermissaoDvqValor(usuarioLogado, processo.codigoEmpresaValue, processo.codigoObraValue, processo.numeroProcessoValue, processo.numeroParcelaValue)
