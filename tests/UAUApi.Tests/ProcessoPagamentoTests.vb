@@ -132,4 +132,14 @@ Public Class ProcessoPagamentoTests
         Assert.EndsWith("Valor permitido no controle de alçada é inferior ao valor do Processo.", CStr(recusas(1)("mensagemInconsistencia")))
         Assert.Equal("D|D", api.Executar("SELECT MIN(Conf_Proc) + '|' + MAX(Conf_Proc) FROM Parc_Proc WHERE Empresa_proc = 31205"))
     End Sub
+
+    ''' <summary>A blank payment remark clears the installment's remark.</summary>
+    <Fact>
+    Public Sub ObservacaoEmBrancoLimpaADaParcela()
+        api.Permitir("FIANALISE")
+        api.Executar("INSERT INTO Parc_Proc (Empresa_proc, Obra_Proc, Num_Proc, NumParc_Proc, ObsPag_Proc) VALUES (31206, 'P3126', 1, 1, 'Antiga')")
+
+        Assert.Equal("true", api.Postar("ProcessoPagamento/AlterarProcessoPagamentoObservacao", "{""codigo_empresa"":31206,""codigo_obra"":""P3126"",""numero_processo"":1,""numero_parcela"":1,""observacao"":""  ""}"))
+        Assert.Equal(DBNull.Value, api.Executar("SELECT ObsPag_Proc FROM Parc_Proc WHERE Empresa_proc = 31206"))
+    End Sub
 End Class
