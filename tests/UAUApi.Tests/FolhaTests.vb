@@ -60,4 +60,27 @@ Public Class FolhaTests
                      recusas.Select(Function(r) $"{r("CodEmpresaLotacao")} {String.Join("|", r("Motivo")).Replace(vbCrLf, "|")}"))
         Assert.Equal(0, CInt(api.Executar("SELECT COUNT(*) FROM MovFuncObra WHERE Empresa_MovFObra IN (31200, 31299)")))
     End Sub
+
+    ''' <summary>
+    ''' Labour allocations refused each with its reason, nothing written: a registration with no employee; a company of
+    ''' another CNPJ than the employee's; a work the company does not have. An employee transferred that month to the other
+    ''' company passes the CNPJ check and is refused only for the work.
+    ''' </summary>
+    <Fact>
+    Public Sub AlocacaoRecusadaPorFuncionarioCnpjOuObraSalvoTransferencia()
+        api.Permitir("FLALOCACAOMAODEOBRA")
+        api.Executar("INSERT INTO Empresas (Codigo_emp, Desc_emp, CGC_emp) VALUES (31210, 'Folha 31210', '31210000100'), (31211, 'Outra 31211', '31211000100')")
+        api.Executar("INSERT INTO Obras (Empresa_obr, Cod_obr, Descr_obr) VALUES (31210, 'AL3', 'Sede'), (31211, 'AL3', 'Sede')")
+        api.Executar("INSERT INTO ObrUsr (Emp_uo, Obr_uo, Usr_uo) VALUES (31210, 'AL3', ''), (31211, 'AL3', '')")
+        api.Executar("INSERT INTO CapacitacaoRH (Num_CapRH, CodPes_CapRH, Empresa_CapRH, Obra_CapRH, MatFunc_CapRH, DtAdimissao_CapRH) VALUES (31210, 31210, 31210, 'AL3', '31210', '2020-01-01'), (31211, 31211, 31210, 'AL3', '31211', '2020-01-01')")
+        api.Executar("INSERT INTO CapRhEmpresa (NumCapRh_CapEmp, Empresa_CapEmp, DataFolha_CapEmp) VALUES (31211, 31211, '2024-05-01')")
+        Dim item = Function(matricula As String, empresa As Integer, obra As String) $"{{""CodEmpresaLotacao"":31210,""Matricula"":""{matricula}"",""MesFolha"":""2024-05-17"",""CodEmpresaAlocacao"":{empresa},""CodObraAlocacao"":""{obra}"",""QtdeAlocada"":10}}"
+
+        Dim recusas = JArray.Parse(api.Postar("Folha/GravarAlocacaoMaoObra", $"{{""ListaAlocacao"":[{item("31299", 31210, "AL3")},{item("31210", 31211, "AL3")},{item("31210", 31210, "AX3")},{item("31211", 31211, "AX3")}]}}"))
+
+        Assert.Equal({"31299 Funcionário não encontrado para empresa de lotação e matrícula informada",
+                     "31210 Cnpj da empresa de lotação do funcionário no mês de alocação, diferente da empresa onde está sendo alocado",
+                     "31210 Obra para alocação informada AX3 não encontrada.", "31211 Obra para alocação informada AX3 não encontrada."}, recusas.Select(Function(r) $"{r("Matricula")} {String.Join("|", r("Motivo"))}"))
+        Assert.Equal(0, CInt(api.Executar("SELECT COUNT(*) FROM CapRhAlocacao WHERE NumCapRh_CapRhAloc IN (31210, 31211)")))
+    End Sub
 End Class
