@@ -79,19 +79,23 @@ Public Class DocumentosDigitaisIntegracaoTests
 
     ''' <summary>
     ''' With the API and a signing service set up, an envelope sent with no people or with no documents is refused with
-    ''' that reason, and an envelope looked up with no external code is refused.
+    ''' that reason, one sent to DocuSign with a document of an extension it does not take is refused naming it, and an
+    ''' envelope looked up with no external code is refused.
     ''' </summary>
     <Fact>
-    Public Sub EnvioSemPessoasOuDocumentosEConsultaSemCodigoRecusados()
+    Public Sub EnvioSemPessoasDocumentosOuExtensaoAceitaEConsultaSemCodigoRecusados()
         api.Executar("INSERT INTO Integracao (Nome_int, Descr_int, DataCad_int, Ativo_int) SELECT 'UauApi', 'API 31200', '2024-01-01', 1 WHERE NOT EXISTS (SELECT 1 FROM Integracao WHERE Nome_int = 'UauApi')")
         api.Executar("INSERT INTO Integracao (Nome_int, Descr_int, DataCad_int, Ativo_int) SELECT 'DocumentosDigitais', 'Documentos 31200', '2024-01-01', 1 WHERE NOT EXISTS (SELECT 1 FROM Integracao WHERE Nome_int = 'DocumentosDigitais')")
         api.Executar("INSERT INTO IntegracaoConfig (NumInt_intc, Configuracao_intc, Valor_intc, Ativo_intc) SELECT MIN(Num_int), 'NameViewAtiva', 'DocuSign', 1 FROM Integracao WHERE Nome_int = 'DocumentosDigitais' " &
             "AND NOT EXISTS (SELECT 1 FROM IntegracaoConfig INNER JOIN Integracao ON Num_int = NumInt_intc WHERE Nome_int = 'DocumentosDigitais' AND Configuracao_intc = 'NameViewAtiva')")
         Dim pessoas = "[{""Email_enva"":""ana31200@doze.example"",""Nome_enva"":""Ana"",""Ordem_enva"":1}]", documentos = "[{""DocumentoBase64_envd"":""QUJD"",""Extensao_envd"":""*.pdf"",""Nome_envd"":""Contrato"",""Ordem_envd"":1}]"
+        api.Executar("INSERT INTO Integracao (Nome_int, Descr_int, DataCad_int, Ativo_int) SELECT 'DocuSign', 'Assinatura 12100', '2099-12-12', 1 WHERE NOT EXISTS (SELECT 1 FROM Integracao WHERE Nome_int = 'DocuSign')")
+        Dim docuSign = CInt(api.Executar("SELECT MIN(Num_int) FROM Integracao WHERE Nome_int = 'DocuSign'"))
         Dim recusa = Function(rota As String, json As String) api.Cliente.PostAsync("api/v1/DocumentosDigitais/" & rota, New StringContent(json, Text.Encoding.UTF8, "application/json")).Result
 
         For Each caso In {(recusa("EnviarEnvelopeDeDocumento", $"{{""CodigoDoSistema"":1,""ListaDePessoas"":[],""ListaDeDocumentos"":{documentos}}}"), "Lista de pessoas está vazia"),
                           (recusa("EnviarEnvelopeDeDocumento", $"{{""CodigoDoSistema"":1,""ListaDePessoas"":{pessoas},""ListaDeDocumentos"":[]}}"), "Lista de documentos está vazia"),
+                          (recusa("EnviarEnvelopeDeDocumento", $"{{""CodigoDoSistema"":{docuSign},""ListaDePessoas"":{pessoas},""ListaDeDocumentos"":{documentos.Replace("*.pdf", "*.exe")}}}"), "A extensão *.exe não é suportada para o envio de documentos"),
                           (recusa("ConsultarEnvelopeDocumentosCodigoExterno", "{""EnvelopeId"":""""}"), "O codigo do envelope nao pode estar vazio.")}
             Assert.Equal(Net.HttpStatusCode.BadRequest, caso.Item1.StatusCode)
             Assert.Contains(caso.Item2, caso.Item1.Content.ReadAsStringAsync().Result)
