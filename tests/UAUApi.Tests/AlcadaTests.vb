@@ -19,8 +19,8 @@ Public Class AlcadaTests
 
     ''' <summary>
     ''' The work's own limit is taken before the company-wide one; with no limit stored, a fine discount on
-    ''' standalone slips (24) is refused with 100 as the limit, and a receipt discount (22) with a value limit
-    ''' compares the amount itself.
+    ''' standalone slips (24) is refused with 100 as the limit while a payment request (1) passes; a receipt discount
+    ''' (22) with a value limit compares the amount itself.
     ''' </summary>
     <Fact>
     Public Sub AlcadaDaObraAntesDaEmpresaESemLimiteCadastrado()
@@ -28,6 +28,6 @@ Public Class AlcadaTests
         Dim validar = Function(tipo As Integer, valor As Integer, obra As String) CDbl(api.Postar("Alcada/ValidaValorDesconto",
             $"{{""i_empresa"":31200,""slogin_usr"":""U31200"",""tp_alcada"":{tipo},""dvlr_informado"":{valor},""sObra"":""{obra}""}}"))
 
-        Assert.Equal({100.0, 100.0, 50.0, 0.0}, {validar(18, 150, "O3120"), validar(24, 1, ""), validar(22, 60, ""), validar(22, 40, "")})
+        Assert.Equal({100.0, 100.0, 0.0, 50.0, 0.0}, {validar(18, 150, "O3120"), validar(24, 1, ""), validar(1, 99999, ""), validar(22, 60, ""), validar(22, 40, "")})
     End Sub
 End Class
