@@ -48,17 +48,17 @@ Public Class FolhaTests
     <Fact>
     Public Sub MovimentacaoRecusadaPorEmpresaOuRateioInexistente()
         api.Permitir("FLFICHAREG")
-        api.Executar("INSERT INTO Empresas (Codigo_emp, Desc_emp) VALUES (31200, 'Folha 31200')")
-        api.Executar("INSERT INTO Obras (Empresa_obr, Cod_obr, Descr_obr) VALUES (31200, 'F3120', 'Sede')")
-        api.Executar("INSERT INTO ObrUsr (Emp_uo, Obr_uo, Usr_uo) VALUES (31200, 'F3120', '')")
-        api.Executar("INSERT INTO CapacitacaoRH (Num_CapRH, CodPes_CapRH, Empresa_CapRH, Obra_CapRH, MatFunc_CapRH, TipoSal_CapRh) VALUES (31200, 31200, 31200, 'F3120', '31200', 1)")
-        Dim item = Function(empresa As Integer, rateio As Integer, obra As String) $"{{""CodEmpresaLotacao"":{empresa},""Matricula"":""31200"",""CodigoRubrica"":31299,""MesFolha"":""2024-05-01"",""CodEmpresaRateio"":{rateio},""CodObraRateio"":""{obra}"",""Proporcao"":50}}"
+        api.Executar("INSERT INTO Empresas (Codigo_emp, Desc_emp) VALUES (31207, 'Folha 31207')")
+        api.Executar("INSERT INTO Obras (Empresa_obr, Cod_obr, Descr_obr) VALUES (31207, 'F3127', 'Sede')")
+        api.Executar("INSERT INTO ObrUsr (Emp_uo, Obr_uo, Usr_uo) VALUES (31207, 'F3127', '')")
+        api.Executar("INSERT INTO CapacitacaoRH (Num_CapRH, CodPes_CapRH, Empresa_CapRH, Obra_CapRH, MatFunc_CapRH, TipoSal_CapRh) VALUES (31207, 31207, 31207, 'F3127', '31207', 1)")
+        Dim item = Function(empresa As Integer, rateio As Integer, obra As String) $"{{""CodEmpresaLotacao"":{empresa},""Matricula"":""31207"",""CodigoRubrica"":31299,""MesFolha"":""2024-05-01"",""CodEmpresaRateio"":{rateio},""CodObraRateio"":""{obra}"",""Proporcao"":50}}"
 
-        Dim recusas = JArray.Parse(api.Postar("Folha/GravarMovimentacaoMensalObra", $"{{""ListaMovimentacaoObra"":[{item(31299, 31200, "F3120")},{item(31200, 31201, "F3121")}]}}"))
+        Dim recusas = JArray.Parse(api.Postar("Folha/GravarMovimentacaoMensalObra", $"{{""ListaMovimentacaoObra"":[{item(31299, 31207, "F3127")},{item(31207, 31208, "F3128")}]}}"))
 
-        Assert.Equal({"31299 Empresa não encontrada", "31200 Empresa de rateio 31201 informada não encontrada.|Obra de rateio informada F3121 não encontrada."},
+        Assert.Equal({"31299 Empresa não encontrada", "31207 Empresa de rateio 31208 informada não encontrada.|Obra de rateio informada F3128 não encontrada."},
                      recusas.Select(Function(r) $"{r("CodEmpresaLotacao")} {String.Join("|", r("Motivo")).Replace(vbCrLf, "|")}"))
-        Assert.Equal(0, CInt(api.Executar("SELECT COUNT(*) FROM MovFuncObra WHERE Empresa_MovFObra IN (31200, 31299)")))
+        Assert.Equal(0, CInt(api.Executar("SELECT COUNT(*) FROM MovFuncObra WHERE Empresa_MovFObra IN (31207, 31299)")))
     End Sub
 
     ''' <summary>
