@@ -104,10 +104,10 @@ namespace Talledex.UAU.DocumentosDigitais.DocuSign
 
                 uow.Begin();
 
-                // Deactivation calls share one unit of work across parallel threads, and each item
-                // is matched against just two other provider names; any other provider stays
-                // active.
-                Parallel.ForEach(reps.ConsultarDocumentosDigitalAtivo(), (item) =>
+                // Deactivation calls run one after another on the unit of work's one connection, and
+                // each item is matched against just two other provider names; any other provider
+                // stays active.
+                foreach (var item in reps.ConsultarDocumentosDigitalAtivo())
                 {
                     if (item.Nome_int == IntegracaoTipos.GetNome_int().ClickSign)
                         reps.DesativarIntegracao(IntegracaoTipos.GetNome_int().ClickSign);
@@ -115,7 +115,7 @@ namespace Talledex.UAU.DocumentosDigitais.DocuSign
                     {
                         reps.DesativarIntegracao(IntegracaoTipos.GetNome_int().AssineOnLine);
                     }
-                });
+                }
 
                 uow.Commit();
             }
