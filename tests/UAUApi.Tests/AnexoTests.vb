@@ -295,4 +295,23 @@ Public Class AnexoTests
         Assert.StartsWith("Não foi localizado a chave de identificação deste anexo no uau.", JObject.Parse(resposta.Content.ReadAsStringAsync().Result).Value(Of String)("Mensagem"))
         Assert.Equal(0, CInt(api.Executar("SELECT COUNT(*) FROM ArquivoVinculado WHERE Identificador_arq = 'SEMVINCULO27040 1'")))
     End Sub
+
+    ''' <summary>
+    ''' A key's linked files found in the attachment folder (joined to it with "\", which names one file here) are listed by
+    ''' name and path, a missing one left out, and counted with the key's comments; a file is read back by its name.
+    ''' </summary>
+    <Fact>
+    Public Sub ArquivosDaChaveListadosContadosELidos()
+        Dim pasta = api.PastaDeAnexos()
+        File.WriteAllText(pasta & "\r30600.txt", "planta 30600")
+        api.Executar("INSERT INTO ArquivoVinculado (Identificador_arq, Empresa_arq, Caminho_arq, Origem_arq) VALUES ('PESSOAS 30600', 1, '\r30600.txt', 1), ('PESSOAS 30600', 1, '\s30600.txt', 1)")
+        api.Executar("INSERT INTO Comentario (NumDoc_Com, User_Com, DataHora_Com, Tipo_Com, UsrLogin_Com, CodGrupo_Com, Empresa_Com, Comentario_Com, Excluido_Com) VALUES ('PESSOAS 30600', 'ANA', '2024-05-01', 0, '', '', 1, 'A', 0)")
+
+        Dim info = JArray.Parse(api.Postar("Anexo/RetonarInfoArquivos", "{""identificador"":""PESSOAS 30600"",""empresa"":""""}"))
+        Assert.Equal({"r30600.txt r30600.txt PESSOAS 30600 1"}, info.Select(Function(a) $"{a("NomeArquivo")} {a("CaminhoArquivo")} {a("Identificador")} {a("Origem")}"))
+        Assert.Equal("2", api.Postar("Anexo/QuantidadeComentariosArquivosPorConstante", "{""constante"":""PESSOAS 30600"",""empresa"":"""",""tipo_comentario"":-1}"))
+        For Each rota In {"RetornaArquivoEmBytes", "RetornaArquivoEmBytesBase64"}
+            Assert.Equal("planta 30600", Encoding.UTF8.GetString(Convert.FromBase64String(JToken.Parse(api.Postar("Anexo/" & rota, "{""nome_arquivo"":""r30600.txt"",""origem"":1}")).Value(Of String)())))
+        Next
+    End Sub
 End Class

@@ -279,4 +279,17 @@ Public Class UsuariosTests
         Assert.Equal({"W2043"}, segunda("Lista").Select(Function(o) CStr(o("codigoObra"))))
         Assert.Equal(2, CInt(segunda("TotalPage")))
     End Sub
+
+    ''' <summary>A user's departments and posts: one without a post comes with none (null), one whose department has no row is left out.</summary>
+    <Fact>
+    Public Sub DepartamentosECargosDoUsuario()
+        api.Executar("INSERT INTO Departamentos (Cod_cad, Descr_cad) VALUES ('D3060', 'Obras 30600'), ('D3061', 'Compras 30601')")
+        api.Executar("INSERT INTO Cargos (Cod_cad, Descr_cad) VALUES ('C3060', 'Engenheiro 30600')")
+        api.Executar("INSERT INTO UsrLot (User_ul, Depto_ul, Cargo_ul) VALUES ('U30600', 'D3060', 'C3060'), ('U30600', 'D3061', NULL), ('U30600', 'D3069', 'C3060'), ('U30601', 'D3060', 'C3060')")
+
+        Dim linhas = CType(JArray.Parse(api.Postar("Usuarios/ConsultarDepartamentosECargosPorUsuario", "{""usuario"":""U30600""}"))(0), JObject).Properties().First().Value.Skip(1)
+
+        Assert.Equal({"D3060 Obras 30600 C3060 Engenheiro 30600", "D3061 Compras 30601 null null"},
+            linhas.Select(Function(l) $"{l("codDepto")} {l("descDepto")} {l("codCargo")} {l("descCargo")}").OrderBy(Function(l) l))
+    End Sub
 End Class
