@@ -209,4 +209,19 @@ Public Class BoletoServicesTests
         Assert.Contains("Eles não possuem os campos Nosso Nº Banco ou Campo livre", carne(28600))
         Assert.Contains("Nenhum boleto encontrado com os dados informados.", carne(28699))
     End Sub
+
+    ''' <summary>A slip's data by bank and number: its own columns with its payer's, company's and sale's, and no other slip's.</summary>
+    <Fact>
+    Public Sub DadosDoBoletoComPagadorEmpresaEVenda()
+        api.Executar("INSERT INTO Empresas (Codigo_emp, Desc_emp) VALUES (30600, 'Emp 30600')")
+        api.Executar("INSERT INTO Pessoas (Cod_pes, Nome_pes) VALUES (30600, 'Ana 30600')")
+        api.Executar("INSERT INTO Bancos (Numero_banco, Nome_banco) VALUES (30600, 'Banco 30600')")
+        api.Executar("INSERT INTO Boleto (SeuNum_Bol, Banco_Bol, ClienteVen_Bol, Empresa_bol, DataEmis_Bol, DataGera_Bol, DataVenc_bol, ValDoc_Bol, NossoNum_Bol) VALUES " &
+                     "(30600, 30600, 30600, 30600, '2024-01-05', '2024-01-05', '2024-02-10', 150.25, '14/030600'), (30601, 30600, 30600, 30600, '2024-01-05', '2024-01-05', '2024-03-10', 9, '14/030601')")
+        api.Executar("INSERT INTO RecebAuto (SeuNum_Rea, Banco_Rea, Empresa_rea, ObraPrc_Rea, NumVendPrc_Rea) VALUES (30600, 30600, 30600, 'B3060', 30600), (30601, 30600, 30600, 'B3060', 30600)")
+
+        Dim boleto = Linhas(api.Postar("BoletoServices/ConsultarDadosDoBoleto", "{""cod_banco"":""30600"",""seu_numero"":""30600""}"))
+
+        Assert.Equal({"14/030600 150.25 Ana 30600 Emp 30600 B3060 30600"}, boleto.Select(Function(b) $"{b("NossoNum_Bol")} {CDbl(b("ValDoc_Bol")).ToString(Globalization.CultureInfo.InvariantCulture)} {b("Nome_pes")} {b("Desc_emp")} {b("ObraPrc_Rea")} {b("NumVendPrc_Rea")}"))
+    End Sub
 End Class
