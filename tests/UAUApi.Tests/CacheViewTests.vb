@@ -27,4 +27,27 @@ Public Class CacheViewTests
 
         Assert.Contains(erros, Function(e) e.StartsWith("ServerError: Object reference not set to an instance of an object") AndAlso e.Contains("GrupoRelacionamentoController.ConsultarGrupoRelacionamento"))
     End Sub
+
+    ''' <summary>
+    ''' The stored log batches (each a packed list of packed records) are read back as their records, unpacked; the other
+    ''' tests' rows, which are no batches, go first.
+    ''' </summary>
+    <Fact>
+    Public Sub LotesGravadosLidosComoRegistros()
+        Dim compactar = Function(texto As String)
+                            Dim dados = Text.Encoding.UTF8.GetBytes(texto)
+                            Using saida As New IO.MemoryStream()
+                                Using zip As New IO.Compression.DeflateStream(saida, IO.Compression.CompressionMode.Compress)
+                                    zip.Write(dados, 0, dados.Length)
+                                End Using
+                                Return Convert.ToBase64String(saida.ToArray())
+                            End Using
+                        End Function
+        Dim itens = String.Concat({"registro 30600", "registro 30601"}.Select(Function(r) "<anyType i:type=""a:base64Binary"" xmlns:a=""http://www.w3.org/2001/XMLSchema"">" & compactar(r) & "</anyType>"))
+        api.Executar("DELETE FROM LogUAUApi")
+        api.Executar("INSERT INTO LogUAUApi (Log_luapi) VALUES ('" & compactar("<ArrayOfanyType xmlns=""http://schemas.microsoft.com/2003/10/Serialization/Arrays"" " &
+            "xmlns:i=""http://www.w3.org/2001/XMLSchema-instance"">" & itens & "</ArrayOfanyType>") & "')")
+
+        Assert.Equal({"registro 30600", "registro 30601"}, JArray.Parse(api.Postar("CacheView/ViewTableLogValue", "{}")).Select(Function(l) CStr(l)))
+    End Sub
 End Class
