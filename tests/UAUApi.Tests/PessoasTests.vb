@@ -301,4 +301,37 @@ Public Class PessoasTests
 
         Assert.Equal(Net.HttpStatusCode.BadRequest, importar("<PessoaXSD><Pessoa><Descricao>Sem FisJur</Descricao></Pessoa></PessoaXSD>").StatusCode)
     End Sub
+
+    ''' <summary>
+    ''' A bank account is refused with all its faults at once (no check digit, letters in the agency, an unknown bank and
+    ''' person), when the person holds it already, and with automatic debit at a bank other than the four that allow it.
+    ''' While the default account is in a shared collection no other account is made the default, nor is that one deleted;
+    ''' an account with no check digit, or one the person does not hold, is not deleted either.
+    ''' </summary>
+    <Fact>
+    Public Sub ContaBancariaRecusadaPorDadosOuCobrancaCompartilhada()
+        api.Permitir("GEBCOPES")
+        api.Permitir("GECCOR")
+        api.Executar("INSERT INTO Pessoas (Cod_pes, Nome_pes, Tipo_pes) VALUES (31600, 'Lia Prado', 0)")
+        api.Executar("INSERT INTO Bancos (Numero_banco, Nome_banco) SELECT 9931, 'Banco 9931' WHERE NOT EXISTS (SELECT 1 FROM Bancos WHERE Numero_banco = 9931)")
+        api.Executar("INSERT INTO PesBanco (Pes_pcb, Banco_pcb, Agencia_pcb, Conta_pcb, Padrao_pcb, NomeAg_pcb, TipoConta_pcb, DebitoAutomatico_pcb) VALUES (31600, 9931, '0001', '3160-0', 1, 'Centro', 0, 0)")
+        api.Executar("INSERT INTO CobrancaCompartilhadaConf (Num_cbc, EmpresaBanco_cbc, NumeroBanco_cbc, ContaBanco_cbc) VALUES (31600, 31, 9931, '9-1')")
+        api.Executar("INSERT INTO CobrancaCompartilhada (NumCbc_ccp, Num_ccp, CodPesPcb_ccp, AgenciaPcb_ccp, ContaPcb_ccp, BancoPcb_ccp) VALUES (31600, 1, 31600, '0001', '3160-0', 9931)")
+        Dim recusa = Function(rota As String, corpo As String) api.Cliente.PostAsync("api/v1/Pessoas/" & rota, New StringContent(corpo, Text.Encoding.UTF8, "application/json")).Result.Content.ReadAsStringAsync().Result
+        Dim gravar = Function(campos As String) recusa("GravarContaBancaria", "{""codigoPessoa"":31600,""banco"":9931,""agencia"":""0001"",""tipo"":0," & campos & "}")
+        Dim excluir = Function(conta As String) recusa("ExcluirBancoEContaPorChave", "{""codigoPessoa"":31600,""banco"":9931,""agencia"":""0001"",""conta"":""" & conta & """}")
+
+        Dim faltas = recusa("GravarContaBancaria", "{""codigoPessoa"":31609,""banco"":9939,""agencia"":""00A1"",""conta"":""31609"",""tipo"":0}")
+        For Each motivo In {"O Número da Conta - Dac deve estar", "A agência deve conter apenas números.", "O banco informado não existe", "A pessoa informada não existe"}
+            Assert.Contains(motivo, faltas)
+        Next
+        Assert.Contains("Essa pessoa já possui essa agência e conta para o banco 9931.", gravar("""conta"":""3160-0"""))
+        Assert.Contains("Débito Automático somente é permitido para os bancos:", gravar("""conta"":""3161-0"",""debitoAutomatico"":true"))
+        Assert.Contains("Não é possível alterar a conta padrão, porque está vinculado a cobrança compartilhada. Empresa: 31 Banco credor: 9931 Conta credora: 9-1", gravar("""conta"":""3162-0"",""padrao"":true"))
+
+        Assert.Contains("A conta informada não foi excluída por haver vínculo com cobrança compartilhada", excluir("3160-0"))
+        Assert.Contains("O Número da Conta - Dac deve estar no seguinte formato", excluir("31600"))
+        Assert.Contains("Não foram encontradas informações de banco e conta com os dados informados", excluir("3169-0"))
+        Assert.Equal("3160-0 1", CStr(api.Executar("SELECT Conta_pcb + ' ' + CAST(Padrao_pcb AS VARCHAR) FROM PesBanco WHERE Pes_pcb = 31600")))
+    End Sub
 End Class
