@@ -110,4 +110,19 @@ Public Class RotinasGeraisTests
         Dim parametros = JArray.Parse(api.Postar("RotinasGerais/ConsultarParamConsultaGeral", $"{{""Id"":{numero},""Personalizado"":1}}"))
         Assert.Equal({"codigo Código 20100 3 - Numerico"}, parametros.Select(Function(p) $"{p("Parametro")} {p("Descricao")} {p("Tipo")}"))
     End Sub
+
+    ''' <summary>A saved general query is not run without its parameter's value, nor with a value that carries a command (which is not run).</summary>
+    <Fact>
+    Public Sub ConsultaGeralRecusaParametroFaltanteOuComComando()
+        api.Permitir("GECONSGER")
+        api.Executar("INSERT INTO Pessoas (Cod_pes, Nome_pes) VALUES (31610, 'Gil 31610')")
+        Dim numero = api.Postar("RotinasGerais/InserirConsultaGeral", "{""ClausulaSql"":""SELECT Nome_pes FROM Pessoas WHERE Cod_pes = <codigo>"",""Descricao"":""Pessoa 31610""," &
+            """CodigoPasta"":""01"",""Status"":0,""Parametros"":[{""Parametro"":""codigo"",""Descricao"":""Código"",""Tipo"":3,""Origem"":0,""Restrito"":0,""MultiSelecao"":0,""Valor"":""1""}]}")
+        Dim executar = Function(parametros As String) api.Cliente.PostAsync("api/v1/RotinasGerais/ExecutarConsultaGeral", New StringContent(
+            $"{{""Id"":{numero},""Personalizado"":1,""Parameters"":[{parametros}]}}", Text.Encoding.UTF8, "application/json")).Result.Content.ReadAsStringAsync().Result
+
+        Assert.Contains("O valor de <codigo> deve ser inserido", executar(""))
+        Assert.Contains("Verifique os parâmetros da requisição.", executar("""codigo"",""31610; DELETE FROM Pessoas WHERE Cod_pes = 31610"""))
+        Assert.Equal("Gil 31610", CStr(api.Executar("SELECT Nome_pes FROM Pessoas WHERE Cod_pes = 31610")))
+    End Sub
 End Class
