@@ -110,4 +110,23 @@ Public Class DiarioObraTests
         Assert.Contains("Chuva 18002", linhas("ConsultarOcorrenciasGeral", "").Select(Function(l) CStr(l("Descricao_ocob"))))
         Assert.Equal({$"{numero} Parou a obra Chuva 18002"}, linhas("ConsultarOcorrenciaDiarioObra", "{""numero"":18002}").Select(Function(l) $"{l("NumOco_odo")} {l("Motivo_odo")} {l("Descricao_ocob")}"))
     End Sub
+
+    ''' <summary>
+    ''' The rights asked for are the diary's user's in OBDIARIOOBRA: one who may only consult and include saves a diary,
+    ''' but has its closing and its deletion refused, and the diary stays open.
+    ''' </summary>
+    <Fact>
+    Public Sub DiarioNaoEFechadoNemExcluidoSemOsDireitosDoUsuario()
+        api.Executar("INSERT INTO Usuarios (Login_usr, Nome_usr) VALUES ('U31620', 'Apontador')")
+        api.Executar("INSERT INTO UsrProg (User_up, Prog_up, Atrib_up) VALUES ('U31620', 'OBDIARIOOBRA', 10)")
+        api.Postar("DiarioObra/GravarDiarioObra", "{""empresa"":31620,""obra"":""D3162"",""data_diario"":""2024-03-01"",""status_diario"":0,""usuario_cad"":""U31620""}")
+        Dim numero = CInt(api.Executar("SELECT Num_dob FROM DiarioObra WHERE Empresa_dob = 31620 AND Obra_dob = 'D3162'"))
+
+        Dim recusa = Function(rota As String, campos As String) api.Cliente.PostAsync("api/v1/DiarioObra/" & rota, New StringContent("{""numero"":" & numero & campos & "}", Text.Encoding.UTF8, "application/json")).Result
+        For Each resposta In {recusa("AtualizarDiarioObra", ",""status_diario"":1"), recusa("ExcluirDiarioObra", "")}
+            Assert.Equal(Net.HttpStatusCode.BadRequest, resposta.StatusCode)
+            Assert.Contains("OBDIARIOOBRA", resposta.Content.ReadAsStringAsync().Result)
+        Next
+        Assert.False(CBool(api.Executar($"SELECT Status_dob FROM DiarioObra WHERE Num_dob = {numero}")))
+    End Sub
 End Class
