@@ -85,4 +85,23 @@ Public Class TerrenoTests
         Assert.Equal("\a19020.jpg|\b19020.pdf", String.Join("|", JArray.Parse(api.Postar("Terreno/ConsultarArquivosVinculadosAoTerrenoPorCodigoTerr", "{""codigo_terreno"":""T19020""}"))(0)("Terreno").Skip(1).
             Select(Function(l) CStr(l("Caminho_arq")))))
     End Sub
+
+    ''' <summary>
+    ''' A proposal with no description is not saved, nor a new one while the plot has an approved proposal: the answer keeps
+    ''' the number sent (0) and the plot keeps only the approved one.
+    ''' </summary>
+    <Fact>
+    Public Sub PropostaSemDescricaoOuComOutraAprovadaNaoEGravada()
+        api.Permitir("VBTERRENO")
+        api.Executar("INSERT INTO Pessoas (Cod_pes, Nome_pes) VALUES (31630, 'Ofertante 31630')")
+        api.Executar("INSERT INTO Terreno (Codigo_Terr, Descricao_Terr) VALUES ('T31630', 'Gleba 31630')")
+        Dim gravar = Function(descricao As String) api.Postar("Terreno/GravarPropostaDoTerreno", "{""info_proposta"":{""codterr_of"":""T31630"",""num_of"":0,""codofertante_of"":31630," &
+            """valormetro_of"":120,""proposta_of"":""" & descricao & """,""aprovado_of"":0,""tipoproposta_of"":0,""valorproposta_of"":240000},""usuario_logado"":""""}")
+
+        Assert.Equal("0", gravar(""))
+        Assert.Equal(0, CInt(api.Executar("SELECT COUNT(*) FROM OfertaTerreno WHERE CodTerr_Of = 'T31630'")))
+        api.Executar("INSERT INTO OfertaTerreno (CodTerr_Of, Num_Of, CodOfertante_Of, Proposta_Of, TipoProposta_Of, ValorMetro_Of, Aprovado_Of) VALUES ('T31630', 1, 31630, 'Aprovada', 0, 100, 1)")
+        Assert.Equal("0", gravar("Outra 31630"))
+        Assert.Equal("Aprovada", CStr(api.Executar("SELECT Proposta_Of FROM OfertaTerreno WHERE CodTerr_Of = 'T31630'")))
+    End Sub
 End Class
