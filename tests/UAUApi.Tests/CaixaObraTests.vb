@@ -207,4 +207,25 @@ Public Class CaixaObraTests
             api.Executar("DELETE FROM ConfigGerais WHERE Item_cfg = 'ConfMobile' AND Valor_cfg LIKE '%21090'")
         End Try
     End Sub
+
+    ''' <summary>
+    ''' A cash request with no due date is refused; one with expenses is a reimbursement, which may not go past the
+    ''' supplier's negative balance: against a debit of 500, 600 is refused and 300 saved as a reimbursement, the expense
+    ''' tied to it.
+    ''' </summary>
+    <Fact>
+    Public Sub ReembolsoNaoPassaDoSaldoNegativo()
+        Cadastros(31640)
+        Lancar(31640, "D", 1, 500, #2024-03-10#)
+        Dim despesa = CInt(api.Executar("SELECT Num_Cx FROM CaixaObra WHERE Empresa_Cx = 31640"))
+        Dim solicitar = Function(campos As String) JObject.Parse(api.Postar("CaixaObra/GravarSolicitacaoCaixaObra", "{""Empresa"":31640,""Obra"":""CX31"",""Pessoa"":31640,""CodigoInsumo"":""CX31640"",""UsuarioSolicitacao"":""ROOT""," & campos & "}"))
+
+        Assert.Contains("'Dt. vencimento' é de preenchimento obrigatório", CStr(solicitar("""Valor"":100")("Mensagem")))
+        Dim recusada = solicitar("""Valor"":600,""Vencimento"":""2024-05-10"",""Despesas"":[" & despesa & "]")
+        Assert.Equal("False O Valor de uma solicitação de reembolso deve ser igual ou menor ao valor do saldo negativo atual.", $"{recusada("Sucesso")} {recusada("Mensagem")}")
+        Assert.Equal(0, CInt(api.Executar("SELECT COUNT(*) FROM SolicitacaoCaixaObra WHERE Empresa_SolCx = 31640")))
+
+        Assert.True(solicitar("""Valor"":300,""Vencimento"":""2024-05-10"",""Despesas"":[" & despesa & "]").Value(Of Boolean)("Sucesso"))
+        Assert.Equal("300 1", CStr(api.Executar($"SELECT CAST(CAST(Valor_SolCx AS INT) AS VARCHAR) + ' ' + CAST(Reembolso_SolCx AS VARCHAR) FROM SolicitacaoCaixaObra INNER JOIN CaixaObra ON SolReembolso_Cx = Num_SolCx WHERE Num_Cx = {despesa}")))
+    End Sub
 End Class
