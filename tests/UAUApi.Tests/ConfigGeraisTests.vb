@@ -84,4 +84,25 @@ Public Class ConfigGeraisTests
         Dim versao = Reflection.AssemblyName.GetAssemblyName(IO.Path.Combine(api.Site, "bin", "UAUApi.dll")).Version.ToString()
         Assert.Equal($"""{versao}""", api.Postar("ConfigGerais/RetornarVersaoWS", "{}"))
     End Sub
+
+    ''' <summary>A company's setting is read from its own row only (type 0, code 0): one of another type is not answered, as a missing general setting is not.</summary>
+    <Fact>
+    Public Sub ConfiguracaoDeOutroTipoOuFaltanteVemVazia()
+        api.Executar("INSERT INTO ConfigEmpresas (CodEmp_cfg, Tipo_cfg, CodTipo_cfg, Configuracao_cfg, Valor_cfg) VALUES (31700, 1, 5, 'WCarencia', '9')")
+
+        Assert.Equal("""""", api.Postar("ConfigGerais/RetornarConfiguracaoEmpresa", "{""empresa"":31700,""configuracao"":""WCarencia""}"))
+        Assert.Equal("""""", api.Postar("ConfigGerais/RetornarConfiguracoesGerais", "{""item"":""T31700"",""configuracao"":""WModelo""}"))
+    End Sub
+
+    ''' <summary>A BI counter that holds no number starts over at 1; BI terms declined after being accepted are answered as not accepted.</summary>
+    <Fact>
+    Public Sub ContadorDoBISemNumeroRecomecaETermoRecusadoDepois()
+        api.Executar("INSERT INTO ConfigUsuarios (Usuario_cfg, Configuracao_cfg, Valor_cfg) VALUES ('U31701', 'ContadorBIUAU', 'x')")
+        api.Postar("ConfigGerais/UpdateConfigUsuario", "{""Tipo"":0,""UsuarioUAU"":""U31701""}")
+        Assert.Equal("1", api.Executar("SELECT Valor_cfg FROM ConfigUsuarios WHERE Usuario_cfg = 'U31701' AND Configuracao_cfg = 'ContadorBIUAU'"))
+
+        api.Postar("ConfigGerais/UpdateConfigUsuario", "{""Tipo"":1,""UsuarioUAU"":""U31701"",""AceitarTermoBIUAU"":true}")
+        api.Postar("ConfigGerais/UpdateConfigUsuario", "{""Tipo"":1,""UsuarioUAU"":""U31701"",""AceitarTermoBIUAU"":false}")
+        Assert.Equal("false", api.Postar("ConfigGerais/UpdateConfigUsuario", "{""Tipo"":1,""UsuarioUAU"":""U31701"",""TermoBIUAU"":true}"))
+    End Sub
 End Class
