@@ -87,4 +87,18 @@ Public Class AutenticadorTests
             Assert.Equal("[]", api.Postar("Autenticador/AutentificarUsuarioTitanium", "{""usuario"":""" & login & """,""senha"":""Casa2025""}"))
         Next
     End Sub
+
+    ''' <summary>A person's portal login (longer than a user's) must name the site's user to sign in; naming it, a wrong password is refused.</summary>
+    <Fact>
+    Public Sub LoginDePessoaExigeUsuarioDoSiteESenhaCerta()
+        api.Executar("INSERT INTO Pessoas (Cod_pes, Nome_pes, Login_pes, Senha_pes) VALUES (31710, 'Ana 31710', 'cliente31710', 'outra')")
+        Dim entrar = Function(site As String) api.Cliente.PostAsync("api/v1/Autenticador/AutenticarUsuario", New StringContent(
+            "{""Login"":""cliente31710"",""Senha"":""Casa2024""" & site & "}", Text.Encoding.UTF8, "application/json")).Result
+
+        For Each caso In {({"", "O parâmetro ''UsuarioUAUSite'' é obrigatório."}), ({",""UsuarioUAUSite"":""SITE""", "Login do usuário ou a senha estão incorretos."})}
+            Dim resposta = entrar(caso(0))
+            Assert.Equal(HttpStatusCode.BadRequest, resposta.StatusCode)
+            Assert.Contains(caso(1), resposta.Content.ReadAsStringAsync().Result)
+        Next
+    End Sub
 End Class
