@@ -169,4 +169,27 @@ Public Class SegurancaTests
         Assert.True(tem("P20130", 8))
         Assert.False(tem("P20130", 2))
     End Sub
+
+    ''' <summary>
+    ''' Under a rule of six characters at least, letters and numbers, and a history of passwords, a short one of letters only
+    ''' is refused for both, and one used before is refused, the password staying the one accepted.
+    ''' </summary>
+    <Fact>
+    Public Sub SenhaRecusadaPorTamanhoLetrasENumerosEHistoricoDaRegra()
+        api.Executar("INSERT INTO Usuarios (Login_usr, Nome_usr, Status_usr) VALUES ('U31720', 'Usuario 31720', 0)")
+        Dim alterar = Function(senha As String) api.Cliente.PostAsync("api/v1/Seguranca/AlterarSenha", New StringContent("{""usuario"":""U31720"",""senha"":""" & senha & """}", Encoding.UTF8, "application/json")).Result.Content.ReadAsStringAsync().Result
+        api.Executar("INSERT INTO RegrasSenhaUAU (Num_RgrShUau, TamanhoMinimo_RgrShUau, SenhaForte_RgrShUau, QtdeHistorico_RgrShUau, DiasExpiracao_RgrShUau, InativarUsuario_RgrShUau, MetodoLogin_RgrShUau) VALUES (200, 6, 1, 3, 0, 0, 0)")
+        Try
+            Dim curta = alterar("abc")
+            Assert.Contains("A senha informada contém 3 caractere(s). O tamanho mínimo para a senha são 6 e o máximo são 15 caracteres.", curta)
+            Assert.Contains("A senha deverá conter letras e números.", curta)
+
+            api.Postar("Seguranca/AlterarSenha", "{""usuario"":""U31720"",""senha"":""Casa2024""}")
+            Dim senha = CStr(api.Executar("SELECT Senha_usr FROM Usuarios WHERE Login_usr = 'U31720'"))
+            Assert.Contains("Informe uma senha diferente, esta senha foi utilizada uma vez por este usuário.", alterar("Casa2024"))
+            Assert.Equal(senha, CStr(api.Executar("SELECT Senha_usr FROM Usuarios WHERE Login_usr = 'U31720'")))
+        Finally
+            api.Executar("DELETE FROM RegrasSenhaUAU WHERE Num_RgrShUau = 200")
+        End Try
+    End Sub
 End Class
