@@ -292,4 +292,22 @@ Public Class UsuariosTests
         Assert.Equal({"D3060 Obras 30600 C3060 Engenheiro 30600", "D3061 Compras 30601 null null"},
             linhas.Select(Function(l) $"{l("codDepto")} {l("descDepto")} {l("codCargo")} {l("descCargo")}").OrderBy(Function(l) l))
     End Sub
+
+    ''' <summary>
+    ''' A user placed in a contract's department, or who approved a purchase simulation not yet approved, is not made
+    ''' inactive: the refusal names the links, and the user stays as it was.
+    ''' </summary>
+    <Fact>
+    Public Sub UsuarioLigadoAContratoOuSimulacaoNaoEInativado()
+        api.Executar("INSERT INTO Usuarios (Login_usr, Nome_usr, Status_usr) VALUES ('U31730', 'Ana 31730', 0), ('U31731', 'Beto 31731', 0)")
+        api.Executar("INSERT INTO UsrLot (User_ul, Depto_ul, Cargo_ul) VALUES ('U31730', 'D3173', 'C3173')")
+        api.Executar("INSERT INTO ContratosDepartamentos (Empresa_contdep, CodCont_contdep, CodDep_contdep) VALUES (31730, 31730, 'D3173')")
+        api.Executar("INSERT INTO Simulacoes (Empresa_sml, Numero_Sml, NumCot_sml, Aprovada_Sml) VALUES (31731, 1, 31731, 0)")
+        api.Executar("INSERT INTO AprovacaoSimulacao (Num_apsim, Empresa_apsim, NumSim_apsim, NumCot_apsim, UsrAprov_apsim) VALUES (31731, 31731, 1, 31731, 'U31731')")
+        Dim inativar = Function(login As String) api.Cliente.PostAsync("api/v1/Usuarios/editarUsuario", New StringContent("{""Login"":""" & login & """,""Nome"":""Outro"",""Status"":true}", Encoding.UTF8, "application/json")).Result.Content.ReadAsStringAsync().Result
+
+        Assert.Contains("O Usuario U31730 não pode ser inativado. Ele está vinculado em departamentos que estão vinculados a um ou mais contratos de material/serviço: Empresa: 31730 Departamento: D3173 Contrato: 31730", inativar("U31730"))
+        Assert.Contains("O Usuario U31731 não pode ser inativado. Ele está vinculado em simulações de compra, onde realizou uma ou mais aprovações para a simulação: Empresa: 31731 Cotação: 31731 Simulação: 1", inativar("U31731"))
+        Assert.Equal(0, CInt(api.Executar("SELECT COUNT(*) FROM Usuarios WHERE Login_usr IN ('U31730', 'U31731') AND (Status_usr <> 0 OR Nome_usr = 'Outro')")))
+    End Sub
 End Class
