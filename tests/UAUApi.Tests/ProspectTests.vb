@@ -248,4 +248,22 @@ Public Class ProspectTests
         Assert.Equal("15150", JToken.Parse(responsavel("U15150")).ToString())
         Assert.Equal("""""", responsavel("U15151"))
     End Sub
+
+    ''' <summary>
+    ''' A prospect who is a client of a sale proposal is not deleted (ErrorPropostaVenda); one a broker's queue entry of
+    ''' an earlier day was serving is deleted, the entry kept but serving nobody.
+    ''' </summary>
+    <Fact>
+    Public Sub ProspectDePropostaNaoEExcluidoEFilaAntigaFicaSemEle()
+        api.Executar("INSERT INTO Prospect (Num_ppt, Nome_ppt, Tipo_ppt, DataCad_ppt, UsrCad_ppt) VALUES (31740, 'Ada 31740', 0, '2024-05-02', 'ANA'), (31741, 'Ari 31741', 0, '2024-05-02', 'ANA')")
+        api.Executar("INSERT INTO PropostaClientes (NumProp_pcli, NumPptCliente_pcli, Tipo_Pcli) VALUES (31740, 31740, 0)")
+        api.Executar("INSERT INTO Pessoas (Cod_pes, Nome_pes) VALUES (31742, 'Corretor 31742')")
+        api.Executar("INSERT INTO LocalAtendimentoFila (Num_std, DataCad_std, Descr_std, AtInat_std) VALUES (31740, '2024-05-02', 'Stand 31740', 0)")
+        api.Executar("INSERT INTO LocalAtendimentoFilaCorretor (NumStd_sfc, DataCadStd_sfc, CodPes_sfc, Ordem_sfc, Status_sfc, NumPptAtend_sfc, HoraIni_sfc) VALUES (31740, '2024-05-02', 31742, 1, 1, 31741, '2024-05-02 09:00')")
+
+        Assert.Equal("1", api.Postar("Prospect/ExcluirProspect", "{""num_ppt"":31740}"))
+        Assert.Equal("0", api.Postar("Prospect/ExcluirProspect", "{""num_ppt"":31741}"))
+        Assert.Equal("31740", CStr(api.Executar("SELECT CAST(Num_ppt AS VARCHAR) FROM Prospect WHERE Num_ppt IN (31740, 31741)")))
+        Assert.Equal(1, CInt(api.Executar("SELECT COUNT(*) FROM LocalAtendimentoFilaCorretor WHERE CodPes_sfc = 31742 AND NumPptAtend_sfc IS NULL AND HoraIni_sfc IS NULL")))
+    End Sub
 End Class
