@@ -330,4 +330,25 @@ Public Class AtendimentoTests
         Assert.Equal(api.Executar("SELECT TOP 1 UsrResp_CfgAtdWeb + ' ' + CAST(NumCanalComunicacao_CfgAtdWeb AS VARCHAR(10)) + ' ' + CASE WHEN VisualizaAtendCategUauWeb_CfgAtdWeb = 1 THEN 'True' ELSE 'False' END FROM ConfigAtendimentoUAUWEB ORDER BY Num_CfgAtdWeb"),
                      $"{config("UsrResp_CfgAtdWeb")} {config("NumCanalComunicacao_CfgAtdWeb")} {config("VisualizaAtendCategUauWeb_CfgAtdWeb")}")
     End Sub
+
+    ''' <summary>
+    ''' A service call is refused with a company but no work, with a work the company does not have, and with a product but
+    ''' no personalization number; none is saved.
+    ''' </summary>
+    <Fact>
+    Public Sub AtendimentoRecusadoPorEmpresaObraOuProdutoIncompletos()
+        api.Executar("INSERT INTO Empresas (Codigo_emp, Desc_emp) VALUES (31750, 'Empresa 31750')")
+        api.Executar("INSERT INTO Obras (Empresa_obr, Cod_obr, Descr_obr) VALUES (31750, 'A3175', 'Obra 31750')")
+        Dim gravar = Function(campos As String) api.Cliente.PostAsync("api/v1/Atendimento/GravarAtendimento", New StringContent("{""atendimento"":{""codcateg_atd"":""AT31750"",""descr_atd"":""Atendimento 31750""," &
+            """usrrespon_atd"":""wf31"",""usrcad_atd"":""wf31"",""numccm_atd"":31750,""codpes_atd"":31750,""retoraten_atd"":0,""datacad_atd"":""2026-07-01T10:00:00""," & campos & "}}", Text.Encoding.UTF8, "application/json")).Result
+
+        For Each caso In {({"""empresa_atd"":31750", "Caso informe a empresa é obrigatório informar a obra e vice-versa."}),
+                          ({"""empresa_atd"":31750,""obra_atd"":""B3175""", "A empresa ou obra são inválidas!"}),
+                          ({"""empresa_atd"":31750,""obra_atd"":""A3175"",""produnid_atd"":1", "Caso informe o produto é necessário informar o número da personalização e vice-versa."})}
+            Dim resposta = gravar(caso(0))
+            Assert.Equal(HttpStatusCode.BadRequest, resposta.StatusCode)
+            Assert.Contains(caso(1), resposta.Content.ReadAsStringAsync().Result)
+        Next
+        Assert.Equal(0, CInt(api.Executar("SELECT COUNT(*) FROM Atendimento WHERE Descr_atd = 'Atendimento 31750'")))
+    End Sub
 End Class
