@@ -174,4 +174,27 @@ Public Class AcompContratosTests
         Assert.Equal("W14", tabela("BuscarDadosEmObras", "{""usr"":""ac14usr"",""r_emp"":14006,""campos_retorno"":""Obras.Cod_obr, Obras.Descr_obr"",""filtraobr_ger"":true}", "Cod_obr"))
         Assert.Equal("""F14""", api.Postar("AcompContratos/BuscarObraFiscal", "{""r_emp"":14006,""obra"":""W14""}"))
     End Sub
+
+    ''' <summary>
+    ''' A contract's follow-up is refused, and not saved, once the contract's end plus its grace days has passed; a contract
+    ''' ended as long ago with no grace set is not blocked.
+    ''' </summary>
+    <Fact>
+    Public Sub AcompanhamentoRecusadoComPrazoECarenciaVencidos()
+        api.Permitir("OBACCONT")
+        api.Executar("INSERT INTO Empresas (Codigo_emp, Desc_emp) VALUES (31780, 'Empresa 31780')")
+        api.Executar("INSERT INTO Obras (Empresa_obr, Cod_obr, Descr_obr) VALUES (31780, 'AC31', 'Torre 31780')")
+        api.Executar("INSERT INTO Contratos (Empresa_cont, Cod_cont, Obra_cont, DtInicio_cont, DtFim_cont, Situacao_cont, Status_cont, CarenciaBloqueioPrazo_cont) VALUES " &
+                     "(31780, 31780, 'AC31', '2024-01-01', '2024-01-31', 0, 1, 10), (31780, 31781, 'AC31', '2024-01-01', '2024-01-31', 0, 1, NULL)")
+        api.Executar("INSERT INTO ItensContrato (Empresa_itens, Contrato_itens, Item_itens, Serv_itens, Qtde_itens, Preco_itens) VALUES (31780, 31780, 1, 'S31', 100, 50), (31780, 31781, 1, 'S31', 100, 50)")
+        Dim gravar = Function(contrato As Integer) api.Cliente.PostAsync("api/v1/AcompContratos/GravarAcompanhamentoContrato", New StringContent("{""acomp_exec_contrato"":{""QtdeAcomp_aec"":4,""TipoTotalizacao_aec"":1," &
+            """Empresa_aec"":31780,""Contrato_aec"":" & contrato & ",""Item_aec"":1,""Serv_aec"":""S31"",""Sequencia_aec"":"""",""CodItem_aec"":"""",""Porc_aec"":4,""DtInicio_aec"":""2024-01-10"",""DtFim_aec"":""2024-01-10"",""Status_aec"":0}," &
+            """casadec_cont"":{""Qtde"":2,""Preco"":2,""Total"":2},""casadec_geral"":{""Qtde"":2,""Preco"":2,""Total"":2},""obra"":""AC31"",""empresa_ativa"":31780}", Text.Encoding.UTF8, "application/json")).Result
+
+        Dim vencido = gravar(31780)
+        Assert.Equal(Net.HttpStatusCode.BadRequest, vencido.StatusCode)
+        Assert.Contains("Acompanhamento de execução do contrato não pode ser realizado, pois prazo do contrato está vencido.", vencido.Content.ReadAsStringAsync().Result)
+        Assert.Equal(Net.HttpStatusCode.OK, gravar(31781).StatusCode)
+        Assert.Equal("31781", CStr(api.Executar("SELECT CAST(Contrato_aec AS VARCHAR) FROM AcompExecContrato WHERE Empresa_aec = 31780")))
+    End Sub
 End Class
