@@ -210,4 +210,23 @@ Public Class InadimplenciaRecuperacaoTests
         Assert.Equal("19600 19600 Devedor 19600 0 TRUE TRUE" & atrasadas, grade(""))
         Assert.Equal(atrasadas.Substring(1), grade("outro19"))
     End Sub
+
+    ''' <summary>A general stage a recovery's stage is based on is not deleted (HaEtapa).</summary>
+    <Fact>
+    Public Sub EtapaGeralEmUsoNaRecuperacaoNaoEExcluida()
+        api.Executar("INSERT INTO InadimpEtapaGeral (Num_ieg, DiasAtraso_ieg, TituloEtapa_ieg, Descr_ieg, UsrCad_ieg, DataCad_ieg, AtInat_ieg) VALUES (31790, 10, 'Aviso', 'Carta', '', '2024-01-01', 1)")
+        api.Executar("INSERT INTO InadimpEtapa (NumIep_ine, Num_ine, NumIeg_ine, DataInicio_ine, AtInat_ine, Descr_ine, Pendente_ine) VALUES (31790, 1, 31790, '2024-01-01', 0, 'Carta', 0)")
+
+        Assert.Equal("2", api.Postar("InadimplenciaRecuperacao/ExcluirEtapa", "{""numero_etapa"":31790}"))
+        Assert.Equal(1, CInt(api.Executar("SELECT COUNT(*) FROM InadimpEtapaGeral WHERE Num_ieg = 31790")))
+    End Sub
+
+    ''' <summary>An overdue sale of a work the API's login has no access to opens no recovery: the answer is 0 and none is stored.</summary>
+    <Fact>
+    Public Sub VendaDeObraSemAcessoNaoAbreRecuperacao()
+        api.Executar("INSERT INTO ContasReceber (NumParc_Prc, Tipo_Prc, NumParcGer_Prc, Empresa_prc, Obra_Prc, NumVend_prc, Data_Prc, Valor_Prc) VALUES (1, 'P', 1, 31791, 'R3179', 31791, '2024-01-10', 1000)")
+
+        Assert.Equal("0", api.Postar("InadimplenciaRecuperacao/InseriParcelaInadimplente", "{""empresa"":31791,""obra"":""R3179"",""venda"":31791}"))
+        Assert.Equal(0, CInt(api.Executar("SELECT COUNT(*) FROM InadimpRecup WHERE Empresa_iep = 31791")))
+    End Sub
 End Class
