@@ -242,4 +242,28 @@ Public Class QuestionarioTests
         Dim data = JsonConvert.DeserializeObject(Of Date)(api.Postar("Questionario/RetornarDataWebService", "{}"))
         Assert.InRange(data, Date.Now.AddMinutes(-1), Date.Now.AddMinutes(1))
     End Sub
+
+    ''' <summary>
+    ''' The app's questionnaire is refused, and nothing of it saved, when applied after today, and when an option whose
+    ''' observation is mandatory comes with four characters or fewer (spaces, dots and commas not counted).
+    ''' </summary>
+    <Fact>
+    Public Sub QuestionarioDoAplicativoRecusadoPorDataFuturaOuObservacaoCurta()
+        api.Executar("INSERT INTO Formulario (Num_Form, Descr_Form, AtInat_form, RespObrigat_Form, Anexos_Form) VALUES (31770, 'Vistoria', 0, 0, 0)")
+        api.Executar("INSERT INTO PergFormulario (Num_PergForm, NumForm_PergForm, Descr_PergForm, TipoResp_PergForm, TipoObjeto_PergForm, NumColunas_PergForm, Ordem_PergForm) VALUES (1, 31770, 'Parede', 0, 0, 1, 1)")
+        api.Executar("INSERT INTO ValoresResp (Num_ValResp, NumForm_ValResp, NumPerg_ValResp, Resp_ValResp, ComObs_ValResp, Ordem_ValResp, ObsObrigatorio_ValResp, Peso_ValResp, Anexos_ValResp) VALUES (1, 31770, 1, 'Ruim', 1, 1, 1, 0, 0)")
+        Dim enviar = Function(data As String, observacao As String) JObject.Parse(api.Postar("Questionario/GravarQuestionarioMOB", JsonConvert.SerializeObject(New With {.Empresa = 0, .SeNovoQuestionario = True,
+            .Questionario = JsonConvert.SerializeObject(New With {.Identificador = "Q31770", .NumeroFormulario = 31770, .DataAplicacao = data, .Usuario = "ANA",
+                .Formulario = New With {.NumeroFormulario = 31770, .Perguntas = {New With {.CodigoFormulario = 31770, .NumeroPergunta = 1, .Pergunta = "Parede",
+                    .TipoResposta = 0, .TipoObjeto = 0, .NumeroColunas = 1, .OrdemPergunta = 1, .Respostas = {New With {.CodigoFormulario = 31770, .NumeroPergunta = 1,
+                        .Identificador = "Q31770", .NumeroValorResposta = 1, .NumeroResposta = 1, .Observacao = observacao}}}}}})})))
+
+        Dim futura = enviar(Date.Today.AddDays(1).ToString("yyyy-MM-dd"), "Parede trincada")
+        Assert.False(futura.Value(Of Boolean)("Sucesso"))
+        Assert.Contains("maior que a Data atual", futura.Value(Of String)("Mensagem"))
+        Dim curta = enviar("2024-05-02", "a. b, c")
+        Assert.False(curta.Value(Of Boolean)("Sucesso"))
+        Assert.Contains("O campo observação da resposta Ruim, deve ser preenchido com mais de quatro caracteres", curta.Value(Of String)("Mensagem"))
+        Assert.Equal(0, CInt(api.Executar("SELECT (SELECT COUNT(*) FROM Questionario WHERE Identificador_Quest = 'Q31770') + (SELECT COUNT(*) FROM RespostasQuest WHERE IdentQuest_Resp = 'Q31770')")))
+    End Sub
 End Class
