@@ -879,6 +879,7 @@ Imports Talledex.UAU.DAL
                 ' "-1" is the default passed to ConsultarConfigGerais, so getting it back means no
                 ' prefix is configured.
                 If prefixo = "-1" Then
+                    codigoPersonalizado = ""
                     prefixo = "TERRENOWEB"
                 Else
                     codigoPersonalizado = prefixo

@@ -104,4 +104,28 @@ Public Class TerrenoTests
         Assert.Equal("0", gravar("Outra 31630"))
         Assert.Equal("Aprovada", CStr(api.Executar("SELECT Proposta_Of FROM OfertaTerreno WHERE CodTerr_Of = 'T31630'")))
     End Sub
+
+    ''' <summary>
+    ''' A plot saved from the web with no code gets the next number of the plots' counter, past one whose code a stored
+    ''' plot uses; with a prefix set, the prefix and the next number of the prefix's own counter. The answer gives the code.
+    ''' </summary>
+    <Fact>
+    Public Sub TerrenoSemCodigoRecebeOProximoNumeroLivreAposOPrefixo()
+        api.Permitir("VBTERRENO")
+        api.Executar("INSERT INTO Pessoas (Cod_pes, Nome_pes) VALUES (31810, 'Corretor 31810')")
+        api.Executar("DELETE FROM NumControl WHERE Chave_Nc = 'TERRENOWEB'")
+        api.Executar("INSERT INTO NumControl (Chave_Nc, UltimoNum_Nc) VALUES ('TERRENOWEB', 31810), ('TERRENOWEBL31', 7)")
+        api.Executar("INSERT INTO Terreno (Codigo_Terr, Descricao_Terr) VALUES ('31811', 'Gleba manual'), ('L318', 'Gleba manual')")
+        Dim gravar = Function() api.Postar("Terreno/GravarTerreno", "{""login_usuario"":"""",""cod_terreno"":"""",""desc_terreno"":""Gleba web"",""descdetalhada_terreno"":""Perto da via"",""area_total"":1000,""area_app"":100," &
+            """qtde_lote"":4,""valormedio_lote"":50000,""cod_responsavel"":31810,""coordenadas"":[]}")
+
+        Assert.Equal("""31812""", gravar())
+        api.Executar("INSERT INTO ConfigGerais (Item_cfg, Configuracao_cfg, Valor_cfg) VALUES ('ConfGeral', 'WTxtPrefixoGerCodigoTerrenoWeb', 'L31')")
+        Try
+            Assert.Equal("""L319""", gravar())
+        Finally
+            api.Executar("DELETE FROM ConfigGerais WHERE Item_cfg = 'ConfGeral' AND Configuracao_cfg = 'WTxtPrefixoGerCodigoTerrenoWeb'")
+        End Try
+        Assert.Equal(2, CInt(api.Executar("SELECT COUNT(*) FROM Terreno WHERE Codigo_Terr IN ('31812', 'L319') AND Descricao_Terr = 'Gleba web'")))
+    End Sub
 End Class
