@@ -334,4 +334,35 @@ Public Class PessoasTests
         Assert.Contains("Não foram encontradas informações de banco e conta com os dados informados", excluir("3169-0"))
         Assert.Equal("3160-0 1", CStr(api.Executar("SELECT Conta_pcb + ' ' + CAST(Padrao_pcb AS VARCHAR) FROM PesBanco WHERE Pes_pcb = 31600")))
     End Sub
+
+    ''' <summary>
+    ''' ManterTelefone refuses an unknown person, a person whose data is locked under the LGPD, two principal phones at once,
+    ''' a principal phone already stored, and one phone twice; no phone is written.
+    ''' </summary>
+    <Fact>
+    Public Sub TelefonesRecusadosPorPessoaBloqueioPrincipalOuRepeticao()
+        api.Permitir("GETELPES")
+        api.Executar("INSERT INTO Pessoas (Cod_pes, Nome_pes, Tipo_pes, BloqueioLgpd_Pes) VALUES (31820, 'Rita Couto', 0, 0), (31821, 'Davi Couto', 0, 1)")
+        api.Executar("INSERT INTO PesTel (Pes_tel, Fone_tel, Ddd_tel, Ram_tel, Tipo_tel, Principal_tel) VALUES (31820, '32213182', '62', '', 0, 0)")
+        Dim manter = Function(pessoa As Integer, telefones As String) api.Cliente.PostAsync("api/v1/Pessoas/ManterTelefone", New StringContent(
+            "{""Numero"":" & pessoa & ",""Telefones"":[" & telefones & "]}", Text.Encoding.UTF8, "application/json")).Result.Content.ReadAsStringAsync().Result
+        Dim fone = Function(numero As String, principal As Integer) "{""DDD"":""62"",""Telefone"":""" & numero & """,""Tipo"":0,""Principal"":" & principal & "}"
+
+        Assert.Contains("O código da pessoa informada não existe.", manter(31829, fone("40013182", 0)))
+        Assert.Contains("Os dados sensíveis estão bloqueados conforme os requisitos da LEI N. 13.709 (LGPD)", manter(31821, fone("40013182", 0)))
+        Assert.Contains("Permitido somente 1 telefone principal.", manter(31820, fone("40013182", 1) & "," & fone("40023182", 1)))
+        Assert.Contains("Telefone: 62 32213182, já está cadastrado para o cliente.", manter(31820, fone("32213182", 1)))
+        Assert.Contains("Não é possível inserir telefones duplicados!", manter(31820, fone("40013182", 0) & "," & fone("40013182", 0)))
+        Assert.Equal("32213182 0", CStr(api.Executar("SELECT Fone_tel + ' ' + CAST(Principal_tel AS VARCHAR) FROM PesTel WHERE Pes_tel IN (31820, 31821)")))
+    End Sub
+
+    ''' <summary>A person sent to be changed under a code no person has is refused as not existing, and nobody is saved.</summary>
+    <Fact>
+    Public Sub PessoaAlteradaComCodigoInexistenteERecusada()
+        Dim resposta = api.Cliente.PostAsync("api/v1/Pessoas/GravarPessoa", New StringContent("{""info_pes"":{""cod_pes"":31829,""nome_pes"":""Ninguem 31829"",""tipo_pes"":0,""cpf_pes"":""86288366757""," &
+            """usrcad_pes"":""U31829"",""status_pes"":1,""atinat_pes"":0,""cadastradoprefeituragyn_pes"":false,""habilitadoriscosacado_pes"":false}}", Text.Encoding.UTF8, "application/json")).Result
+
+        Assert.Contains("O registro atual não existe ou foi excluído.", resposta.Content.ReadAsStringAsync().Result)
+        Assert.Equal(0, CInt(api.Executar("SELECT COUNT(*) FROM Pessoas WHERE Nome_pes = 'Ninguem 31829'")))
+    End Sub
 End Class
