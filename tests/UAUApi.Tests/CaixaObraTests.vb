@@ -228,4 +228,31 @@ Public Class CaixaObraTests
         Assert.True(solicitar("""Valor"":300,""Vencimento"":""2024-05-10"",""Despesas"":[" & despesa & "]").Value(Of Boolean)("Sucesso"))
         Assert.Equal("300 1", CStr(api.Executar($"SELECT CAST(CAST(Valor_SolCx AS INT) AS VARCHAR) + ' ' + CAST(Reembolso_SolCx AS VARCHAR) FROM SolicitacaoCaixaObra INNER JOIN CaixaObra ON SolReembolso_Cx = Num_SolCx WHERE Num_Cx = {despesa}")))
     End Sub
+
+    ''' <summary>
+    ''' A cash entry is not put in with an input the general inputs lack (the phone app's CAP set: without it the input's
+    ''' own CAP is read first, and the missing row fails), nor with a negative quantity; one tied to a payment process can be
+    ''' neither changed nor deleted, and keeps its price.
+    ''' </summary>
+    <Fact>
+    Public Sub LancamentoRecusadoPorInsumoQuantidadeOuProcessoVinculado()
+        Cadastros(31830)
+        Lancar(31830, "D", 1, 40, #2024-03-10#)
+        Dim numero = CInt(api.Executar("SELECT Num_Cx FROM CaixaObra WHERE Empresa_Cx = 31830"))
+        api.Executar($"INSERT INTO CaixaProc (NumProc_CxProc, NumCx_CxProc, Origem_CxProc, ValorProc_CxProc) VALUES (31830, {numero}, 0, 40)")
+        Dim gravar = Function(campos As String) JObject.Parse(api.Postar("CaixaObra/GravarLancamentoCaixaObra", "{""CodigoPessoa"":31830,""CodigoEmpresa"":31830,""CodigoObra"":""CX31"",""Usuario"":""ROOT""," &
+            """Tipo"":""D"",""Preco"":50,""DataPagamento"":""2024-03-10""," & campos & "}"))("Mensagem").ToString()
+
+        api.Executar("INSERT INTO ConfigGerais (Item_cfg, Configuracao_cfg, Valor_cfg) VALUES ('ConfMobile', 'wCapCO', 'CAP31830')")
+        Try
+            Assert.Contains("Código do insumo ( CX31839 ) não existe em insumos geral.", gravar("""CodigoInsumo"":""CX31839"",""Quantidade"":1"))
+        Finally
+            api.Executar("DELETE FROM ConfigGerais WHERE Item_cfg = 'ConfMobile' AND Configuracao_cfg = 'wCapCO'")
+        End Try
+        Assert.Contains("Tipo de dado inválido!", gravar("""CodigoInsumo"":""CX31830"",""Quantidade"":-1"))
+        Assert.Contains("Esse campo não pode ser alterado, pois a despesa já foi vinculada a um processo!", gravar($"""NumeroCaixa"":{numero},""CodigoInsumo"":""CX31830"",""Quantidade"":1"))
+        Assert.Contains("Esta despesa não pode ser removida pois já foi vinculada a um processo!",
+            JObject.Parse(api.Postar("CaixaObra/DeletarLancamentoCaixaObra", "{""NumeroCaixa"":" & numero & ",""Usuario"":""ROOT""}"))("Mensagem").ToString())
+        Assert.Equal("40", CStr(api.Executar("SELECT CAST(CAST(Preco_Cx AS INT) AS VARCHAR) FROM CaixaObra WHERE Empresa_Cx = 31830")))
+    End Sub
 End Class
