@@ -310,4 +310,24 @@ Public Class UsuariosTests
         Assert.Contains("O Usuario U31731 não pode ser inativado. Ele está vinculado em simulações de compra, onde realizou uma ou mais aprovações para a simulação: Empresa: 31731 Cotação: 31731 Simulação: 1", inativar("U31731"))
         Assert.Equal(0, CInt(api.Executar("SELECT COUNT(*) FROM Usuarios WHERE Login_usr IN ('U31730', 'U31731') AND (Status_usr <> 0 OR Nome_usr = 'Outro')")))
     End Sub
+
+    ''' <summary>
+    ''' GravarUsuario refuses a new user with no e-mail or an invalid one, a change of a login no user has, making ROOT
+    ''' inactive, and clearing a stored e-mail; none of them is written.
+    ''' </summary>
+    <Fact>
+    Public Sub UsuarioRecusadoPorEmailLoginOuRoot()
+        api.Executar("INSERT INTO Usuarios (Login_usr, Nome_usr, Email_usr, Status_usr) VALUES ('U31840', 'Ana 31840', 'ana31840@exemplo.com.br', 0)")
+        api.Executar("INSERT INTO Usuarios (Login_usr, Nome_usr, Status_usr) SELECT 'ROOT', 'Root', 0 WHERE NOT EXISTS (SELECT 1 FROM Usuarios WHERE Login_usr = 'ROOT')")
+        Dim gravar = Function(acao As Integer, login As String, email As String, campos As String) api.Postar("Usuarios/GravarUsuario", "{""tipo_acao"":" & acao & ",""usr"":{" & campos &
+            """UsrInfo"":{""Login_usr"":""" & login & """,""Nome_usr"":""Outro"",""Email_usr"":""" & email & """,""Status_usr"":0,""Anexos_usr"":0,""CodPes_usr"":0,""RepresentaGrupo_usr"":0," &
+            """DataCad_usr"":""2024-01-01"",""DataAlt_usr"":""2024-01-01"",""DataloginUau_usr"":""2024-01-01""}}}")
+
+        Assert.Contains("O e-mail do usuário não pode ficar vazio.", gravar(0, "U31841", "", ""))
+        Assert.Contains("Email inválido.", gravar(0, "U31841", "sem-arroba", ""))
+        Assert.Contains("O login do usuáro não pode ser alterado.", gravar(1, "U31849", "u31849@exemplo.com.br", ""))
+        Assert.Contains("O usuário ROOT não pode ser inativado!", gravar(1, "ROOT", "root@exemplo.com.br", """MarcouInativarUsuario"":true,"))
+        Assert.Contains("O e-mail do usuário não pode ser apagado!", gravar(1, "U31840", "", """EmailOriginal"":""ana31840@exemplo.com.br"","))
+        Assert.Equal("Ana 31840 ana31840@exemplo.com.br", CStr(api.Executar("SELECT Nome_usr + ' ' + Email_usr FROM Usuarios WHERE Login_usr IN ('U31840', 'U31841', 'U31849')")))
+    End Sub
 End Class
