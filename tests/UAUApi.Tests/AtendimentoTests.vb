@@ -351,4 +351,23 @@ Public Class AtendimentoTests
         Next
         Assert.Equal(0, CInt(api.Executar("SELECT COUNT(*) FROM Atendimento WHERE Descr_atd = 'Atendimento 31750'")))
     End Sub
+
+    ''' <summary>
+    ''' A pendency with no dates and no message is refused with each missing field named, and none is written; reading a
+    ''' pendency needs its number and its responsible.
+    ''' </summary>
+    <Fact>
+    Public Sub PendenciaSemDatasEMensagemERecusada()
+        api.Permitir("GEPENDEN")
+        api.Executar("INSERT INTO Usuarios (Login_usr, Nome_usr, RepresentaGrupo_usr, RepresentaDepartamento_usr) VALUES ('U31850', 'Destino 31850', 0, 0)")
+        Dim recusa = Function(rota As String, corpo As String) api.Cliente.PostAsync("api/v1/Atendimento/" & rota, New StringContent(corpo, Text.Encoding.UTF8, "application/json")).Result.Content.ReadAsStringAsync().Result
+
+        Dim faltas = recusa("GerarPendencia", "{""usuariouau_destino"":""U31850""}")
+        For Each campo In {"data_aviso", "hora_aviso", "mensagem", "data_prevista"}
+            Assert.Contains($"É obrigatório informar o parâmetro {campo}.", faltas)
+        Next
+        Assert.Equal(0, CInt(api.Executar("SELECT COUNT(*) FROM Pendencia WHERE QuemR_Pen = 'U31850'")))
+        Assert.Contains("O número da pendência é obrigatório!", recusa("ConsultarPendencia", "{""numero"":0,""responsavel_resolucao"":""U31850""}"))
+        Assert.Contains("O responsável pela resolução da pendência é obrigatório", recusa("ConsultarPendencia", "{""numero"":1}"))
+    End Sub
 End Class
