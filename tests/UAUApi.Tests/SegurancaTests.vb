@@ -192,4 +192,16 @@ Public Class SegurancaTests
             api.Executar("DELETE FROM RegrasSenhaUAU WHERE Num_RgrShUau = 200")
         End Try
     End Sub
+
+    ''' <summary>With no rule to inactivate, a wrong password is answered with no refusal and not counted; the user stays active.</summary>
+    <Fact>
+    Public Sub SemRegraDeInativarSenhaErradaNaoEContada()
+        api.Executar("INSERT INTO Usuarios (Login_usr, Nome_usr, Status_usr) VALUES ('U31860', 'Usuario 31860', 0)")
+
+        For Each tentativa In {1, 2, 3}
+            api.Postar("Seguranca/InativarUsuarioPorSenhaErrada", "{""usuario"":""U31860""}")
+        Next
+        Assert.Equal(0, CInt(api.Executar("SELECT Status_usr FROM Usuarios WHERE Login_usr = 'U31860'")))
+        Assert.Equal(0, CInt(api.Executar("SELECT COUNT(*) FROM ConfigUsuarios WHERE Usuario_cfg = 'U31860'")))
+    End Sub
 End Class
