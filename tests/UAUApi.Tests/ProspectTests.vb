@@ -266,4 +266,21 @@ Public Class ProspectTests
         Assert.Equal("31740", CStr(api.Executar("SELECT CAST(Num_ppt AS VARCHAR) FROM Prospect WHERE Num_ppt IN (31740, 31741)")))
         Assert.Equal(1, CInt(api.Executar("SELECT COUNT(*) FROM LocalAtendimentoFilaCorretor WHERE CodPes_sfc = 31742 AND NumPptAtend_sfc IS NULL AND HoraIni_sfc IS NULL")))
     End Sub
+
+    ''' <summary>
+    ''' A prospect's document saved with the person's documents to be kept in step is copied to the documents of the person
+    ''' the prospect became; a prospect that became no person copies it nowhere.
+    ''' </summary>
+    <Fact>
+    Public Sub DocumentoDoProspectCopiadoParaAPessoaVinculada()
+        api.Executar("INSERT INTO Pessoas (Cod_pes, Nome_pes, Tipo_pes) VALUES (31870, 'Ada Prado', 0)")
+        api.Executar("INSERT INTO Prospect (Num_ppt, Nome_ppt, Tipo_ppt, DataCad_ppt, UsrCad_ppt, CodPes_ppt) VALUES (31870, 'Ada Prado', 0, '2024-05-02', 'ANA', 31870), (31871, 'Ari Prado', 0, '2024-05-02', 'ANA', NULL)")
+        For Each prospect In {31870, 31871}
+            api.Postar("Prospect/GravarDocumentoProspect", "{""prospectdoc_info"":{""numProspect"":" & prospect & ",""tipoProspect"":1,""registro"":""GO-" & prospect & """,""orgaoEmissor"":""SSP""," &
+                """usuarioAlterou"":""ana""},""atualizardocumento_pessoas"":true,""usuario_logado"":""ana""}")
+        Next
+
+        Assert.Equal(2, CInt(api.Executar("SELECT COUNT(*) FROM ProspectDoc WHERE NumPpt_ppd IN (31870, 31871)")))
+        Assert.Equal("31870 GO-31870 SSP", CStr(api.Executar("SELECT CAST(CodPes_Doc AS VARCHAR) + ' ' + Registro_Doc + ' ' + OrgaoEmissor_Doc FROM PessoasDoc WHERE Tipo_Doc = 1 AND Registro_Doc LIKE 'GO-3187_'")))
+    End Sub
 End Class
