@@ -197,4 +197,32 @@ Public Class AcompContratosTests
         Assert.Equal(Net.HttpStatusCode.OK, gravar(31781).StatusCode)
         Assert.Equal("31781", CStr(api.Executar("SELECT CAST(Contrato_aec AS VARCHAR) FROM AcompExecContrato WHERE Empresa_aec = 31780")))
     End Sub
+
+    ''' <summary>
+    ''' A contract's follow-up is not deleted while it has an attachment, when its status changed since it was read, nor at
+    ''' status 2 while its measurement exists; each refusal is answered and the follow-ups stay.
+    ''' </summary>
+    <Fact>
+    Public Sub AcompanhamentoNaoExcluidoComAnexoStatusAlteradoOuMedicao()
+        api.Permitir("OBACCONT")
+        api.Executar("INSERT INTO Empresas (Codigo_emp, Desc_emp) VALUES (31880, 'Empresa 31880')")
+        api.Executar("INSERT INTO Obras (Empresa_obr, Cod_obr, Descr_obr) VALUES (31880, 'AC38', 'Torre 31880')")
+        api.Executar("INSERT INTO Contratos (Empresa_cont, Cod_cont, Obra_cont, DtInicio_cont, DtFim_cont, Situacao_cont, Status_cont) VALUES (31880, 31880, 'AC38', '2024-01-01', '2099-12-31', 0, 1)")
+        api.Executar("INSERT INTO ItensContrato (Empresa_itens, Contrato_itens, Item_itens, Serv_itens, Qtde_itens, Preco_itens) VALUES (31880, 31880, 1, 'S38', 100, 50)")
+        api.Executar("INSERT INTO AcompExecContrato (Empresa_aec, Contrato_aec, Cod_aec, Item_aec, Serv_aec, Sequencia_aec, CodItem_aec, Qtde_aec, Porc_aec, DtInicio_aec, DtFim_aec, Status_aec, Anexos_aec, CodMed_aec) VALUES " &
+                     "(31880, 31880, 1, 1, 'S38', '', '', 4, 4, '2024-03-01', '2024-03-01', 0, 1, NULL), (31880, 31880, 2, 1, 'S38', '', '', 4, 4, '2024-03-01', '2024-03-01', 1, 0, NULL), " &
+                     "(31880, 31880, 3, 1, 'S38', '', '', 4, 4, '2024-03-01', '2024-03-01', 2, 0, 1)")
+        api.Executar("INSERT INTO Medicoes (Empresa_med, Contrato_med, Cod_med, Status_med) VALUES (31880, 31880, 1, 0)")
+        Dim excluir = Function(codigo As Integer, status As Integer) JObject.Parse(api.Postar("AcompContratos/ExcluirAcompanhamento", "{""acomp"":{""Cod_aec"":" & codigo & ",""Qtde_aec"":4," &
+            """QtdeAcomp_aec"":4,""TipoTotalizacao_aec"":1,""Empresa_aec"":31880,""Contrato_aec"":31880,""Item_aec"":1,""Serv_aec"":""S38"",""Sequencia_aec"":"""",""CodItem_aec"":"""",""Porc_aec"":4," &
+            """DtInicio_aec"":""2024-03-01"",""DtFim_aec"":""2024-03-01"",""Status_aec"":" & status & ",""CodMed_aec"":1},""codigo_empresa"":31880,""codigo_obra"":""AC38"",""mes_pl"":""2024-03-01""}"))
+
+        For Each caso In {(1, 0, "Não será possível excluir o acompanhamento devido possuir anexo vinculado."), (2, 0, "O acompanhamento foi alterado por um outro usuário UAU!"),
+                          (3, 2, "Não é possível remover o Acompanhamento 3, pois está sendo utilizado")}
+            Dim resposta = excluir(caso.Item1, caso.Item2)
+            Assert.False(resposta.Value(Of Boolean)("AcompValido"))
+            Assert.Contains(caso.Item3, resposta.Value(Of String)("MensValidacao"))
+        Next
+        Assert.Equal(3, CInt(api.Executar("SELECT COUNT(*) FROM AcompExecContrato WHERE Empresa_aec = 31880")))
+    End Sub
 End Class
