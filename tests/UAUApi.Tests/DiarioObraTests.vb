@@ -123,10 +123,15 @@ Public Class DiarioObraTests
         Dim numero = CInt(api.Executar("SELECT Num_dob FROM DiarioObra WHERE Empresa_dob = 31620 AND Obra_dob = 'D3162'"))
 
         Dim recusa = Function(rota As String, campos As String) api.Cliente.PostAsync("api/v1/DiarioObra/" & rota, New StringContent("{""numero"":" & numero & campos & "}", Text.Encoding.UTF8, "application/json")).Result
-        For Each resposta In {recusa("AtualizarDiarioObra", ",""status_diario"":1"), recusa("ExcluirDiarioObra", "")}
-            Assert.Equal(Net.HttpStatusCode.BadRequest, resposta.StatusCode)
-            Assert.Contains("OBDIARIOOBRA", resposta.Content.ReadAsStringAsync().Result)
-        Next
-        Assert.False(CBool(api.Executar($"SELECT Status_dob FROM DiarioObra WHERE Num_dob = {numero}")))
+        ' The diary is taken out at the end: it holds one of the first numbers, which another test of this class writes by hand.
+        Try
+            For Each resposta In {recusa("AtualizarDiarioObra", ",""status_diario"":1"), recusa("ExcluirDiarioObra", "")}
+                Assert.Equal(Net.HttpStatusCode.BadRequest, resposta.StatusCode)
+                Assert.Contains("OBDIARIOOBRA", resposta.Content.ReadAsStringAsync().Result)
+            Next
+            Assert.False(CBool(api.Executar($"SELECT Status_dob FROM DiarioObra WHERE Num_dob = {numero}")))
+        Finally
+            api.Executar($"DELETE FROM DiarioObra WHERE Num_dob = {numero}")
+        End Try
     End Sub
 End Class
