@@ -365,4 +365,20 @@ Public Class PessoasTests
         Assert.Contains("O registro atual não existe ou foi excluído.", resposta.Content.ReadAsStringAsync().Result)
         Assert.Equal(0, CInt(api.Executar("SELECT COUNT(*) FROM Pessoas WHERE Nome_pes = 'Ninguem 31829'")))
     End Sub
+
+    ''' <summary>
+    ''' A person's portal access is refused with nothing to change, with an invalid e-mail, and for a person whose data is
+    ''' locked under the LGPD; nothing is changed.
+    ''' </summary>
+    <Fact>
+    Public Sub AcessoAoPortalRecusadoSemDadosEmailInvalidoOuBloqueioLgpd()
+        api.Executar("INSERT INTO Pessoas (Cod_pes, Nome_pes, Tipo_pes, Email_pes, BloqueioLgpd_Pes) VALUES (31890, 'Iva Reis', 0, 'iva@exemplo.com.br', 0), (31891, 'Ugo Reis', 0, 'ugo@exemplo.com.br', 1)")
+        Dim alterar = Function(pessoa As Integer, campos As String) api.Cliente.PostAsync("api/v1/Pessoas/AlterarPessoaAcessoPortal", New StringContent(
+            "{""codigo_pessoa"":" & pessoa & campos & "}", Text.Encoding.UTF8, "application/json")).Result.Content.ReadAsStringAsync().Result
+
+        Assert.Contains("Informe os dados do cliente 'Login' ou 'Senha' ou 'E-mail' para realizar a alteração.", alterar(31890, ""))
+        Assert.Contains("O e-mail informado é inválido.", alterar(31890, ",""email"":""iva.exemplo"""))
+        Assert.Contains("Os dados sensíveis estão bloqueados", alterar(31891, ",""email"":""ugo2@exemplo.com.br"""))
+        Assert.Equal(0, CInt(api.Executar("SELECT COUNT(*) FROM Pessoas WHERE Cod_pes IN (31890, 31891) AND (Email_pes NOT LIKE '%@exemplo.com.br' OR Email_pes = 'ugo2@exemplo.com.br')")))
+    End Sub
 End Class
