@@ -2581,6 +2581,7 @@ Public Class GerUsuarios
                 .Query.AddWhereParemeter(objPrg.Where.Cod_prg)
                 .Query.Load(WhereParameter.Conj.AND_)
 
+                objResultado.Sucesso = True
                 If Not .DefaultView.EOF Then
                     ' Each code is followed by a space inside the message. Example: codes X1 and
                     ' X2 give "X1 X2 ".
@@ -2596,7 +2597,6 @@ Public Class GerUsuarios
 
                 End If
 
-                objResultado.Sucesso = True
                 Return objResultado
             End With
 
