@@ -283,4 +283,15 @@ Public Class ProspectTests
         Assert.Equal(2, CInt(api.Executar("SELECT COUNT(*) FROM ProspectDoc WHERE NumPpt_ppd IN (31870, 31871)")))
         Assert.Equal("31870 GO-31870 SSP", CStr(api.Executar("SELECT CAST(CodPes_Doc AS VARCHAR) + ' ' + Registro_Doc + ' ' + OrgaoEmissor_Doc FROM PessoasDoc WHERE Tipo_Doc = 1 AND Registro_Doc LIKE 'GO-3187_'")))
     End Sub
+
+    ''' <summary>A follow-up in an open group but a closed relationship (one with an end date) is not deleted (RelacionamentoFechado).</summary>
+    <Fact>
+    Public Sub AcompanhamentoDeRelacionamentoFechadoNaoEExcluido()
+        api.Executar("INSERT INTO ProspectGrupoRelacionamento (NumProsp_pgr, NumGrlc_pgr, Num_pgr, DataCad_pgr) VALUES (31930, 31930, 1, '2024-01-01')")
+        api.Executar("INSERT INTO ProspectAgrupRelacionamento (NumProsp_par, NumGrlc_par, NumPgr_par, NumRlc_par, DataCad_par, DataFim_par) VALUES (31930, 31930, 1, 1, '2024-01-01', '2024-02-01')")
+        api.Executar("INSERT INTO ProspectAcomp (NumProsp_ppa, NumGrlc_ppa, NumPgr_ppa, NumRlc_ppa, Num_ppa, Obs_ppa, DataCad_ppa, DataAcomp_ppa) VALUES (31930, 31930, 1, 1, 1, 'Ligou', '2024-01-10', '2024-01-10')")
+
+        Assert.Equal("1", api.Postar("Prospect/GerenciarExclusaoAcompanhamento", "{""num_prosp"":31930,""num_grlc"":31930,""num_pgr"":1,""num_rlc"":1,""num_acomp"":1,""usr_cod"":""ana""}"))
+        Assert.Equal(1, CInt(api.Executar("SELECT COUNT(*) FROM ProspectAcomp WHERE NumProsp_ppa = 31930")))
+    End Sub
 End Class
