@@ -255,4 +255,16 @@ Public Class CaixaObraTests
             JObject.Parse(api.Postar("CaixaObra/DeletarLancamentoCaixaObra", "{""NumeroCaixa"":" & numero & ",""Usuario"":""ROOT""}"))("Mensagem").ToString())
         Assert.Equal("40", CStr(api.Executar("SELECT CAST(CAST(Preco_Cx AS INT) AS VARCHAR) FROM CaixaObra WHERE Empresa_Cx = 31830")))
     End Sub
+
+    ''' <summary>The pending cash requests grouped for approval are none for a user without the right to approve them.</summary>
+    <Fact>
+    Public Sub SolicitacoesAgrupadasSoParaQuemPodeAprovar()
+        Cadastros(31940)
+        api.Postar("CaixaObra/GravarSolicitacaoCaixaObra", "{""Empresa"":31940,""Obra"":""CX31"",""Pessoa"":31940,""CodigoInsumo"":""CX31940"",""UsuarioSolicitacao"":""ROOT"",""Valor"":70,""Vencimento"":""2024-06-10""}")
+        api.Executar("INSERT INTO Usuarios (Login_usr, Nome_usr, Status_usr) VALUES ('U31940', 'Sem direito 31940', 0)")
+        Dim grupos = Function(usuario As String) JArray.Parse(api.Postar("CaixaObra/ConsultarSolicitacaoCaixaObraAgrupada", "{""EmpObra"":""31940|CX31"",""DtVencimento"":""2024-06-10"",""usuarioAprovacao"":""" & usuario & """}"))
+
+        Assert.Empty(grupos("U31940"))
+        Assert.Equal({"70 1"}, grupos("ROOT").Select(Function(g) $"{g.Value(Of Double)("valor")} {g("quantidade")}"))
+    End Sub
 End Class
