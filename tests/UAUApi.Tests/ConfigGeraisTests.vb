@@ -105,4 +105,16 @@ Public Class ConfigGeraisTests
         api.Postar("ConfigGerais/UpdateConfigUsuario", "{""Tipo"":1,""UsuarioUAU"":""U31701"",""AceitarTermoBIUAU"":false}")
         Assert.Equal("false", api.Postar("ConfigGerais/UpdateConfigUsuario", "{""Tipo"":1,""UsuarioUAU"":""U31701"",""TermoBIUAU"":true}"))
     End Sub
+
+    ''' <summary>A user's BI sign-in saved again takes the new password in place of the stored one.</summary>
+    <Fact>
+    Public Sub AcessoAoBIGravadoDeNovoTrocaASenha()
+        For Each senha In {"s3nh4", "n0v4"}
+            api.Postar("ConfigGerais/ConfigUserBIUAU", "{""UsuarioUAU"":""U31950"",""UsuarioBI"":""bia"",""SenhaBI"":""" & senha & """}")
+        Next
+
+        Dim acesso = JObject.Parse(JToken.Parse(api.Postar("ConfigGerais/RetornarConfigUsuario", "{""UsuarioUAU"":""U31950""}")).Value(Of String)())
+        Assert.Equal("bia n0v4", $"{acesso("username")} {acesso("password")}")
+        Assert.Equal(1, CInt(api.Executar("SELECT COUNT(*) FROM ConfigUsuarios WHERE Usuario_cfg = 'U31950' AND Configuracao_cfg = 'BIUAU'")))
+    End Sub
 End Class
