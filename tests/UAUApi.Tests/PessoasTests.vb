@@ -381,4 +381,24 @@ Public Class PessoasTests
         Assert.Contains("Os dados sensíveis estão bloqueados", alterar(31891, ",""email"":""ugo2@exemplo.com.br"""))
         Assert.Equal(0, CInt(api.Executar("SELECT COUNT(*) FROM Pessoas WHERE Cod_pes IN (31890, 31891) AND (Email_pes NOT LIKE '%@exemplo.com.br' OR Email_pes = 'ugo2@exemplo.com.br')")))
     End Sub
+
+    ''' <summary>
+    ''' Making an account the default is refused for an unknown bank, for an unknown person (whose message is the one given
+    ''' when both are unknown), for an account the person does not hold, and for the account already the default.
+    ''' </summary>
+    <Fact>
+    Public Sub ContaPadraoRecusadaPorBancoPessoaOuContaInvalidos()
+        api.Permitir("GEBCOPES")
+        api.Executar("INSERT INTO Pessoas (Cod_pes, Nome_pes, Tipo_pes) VALUES (31960, 'Noa Lins', 0)")
+        api.Executar("INSERT INTO Bancos (Numero_banco, Nome_banco) SELECT 9931, 'Banco 9931' WHERE NOT EXISTS (SELECT 1 FROM Bancos WHERE Numero_banco = 9931)")
+        api.Executar("INSERT INTO PesBanco (Pes_pcb, Banco_pcb, Agencia_pcb, Conta_pcb, Padrao_pcb, NomeAg_pcb, TipoConta_pcb, DebitoAutomatico_pcb) VALUES (31960, 9931, '0001', '3196-0', 1, 'Centro', 0, 0)")
+        Dim padrao = Function(pessoa As Integer, banco As Integer, conta As String) api.Cliente.PostAsync("api/v1/Pessoas/AlterarContaPadrao", New StringContent(
+            "{""CodigoPessoa"":" & pessoa & ",""CodigoBanco"":" & banco & ",""Agencia"":""0001"",""Conta"":""" & conta & """}", Text.Encoding.UTF8, "application/json")).Result.Content.ReadAsStringAsync().Result
+
+        Assert.Contains("O banco informado não existe no banco de dados.", padrao(31960, 9939, "3196-0"))
+        Assert.Contains("A pessoa informada não existe no banco de dados.", padrao(31969, 9939, "3196-0"))
+        Assert.Contains("Conta não encontrada para a pessoa informada.", padrao(31960, 9931, "3197-0"))
+        Assert.Contains("A conta informada já é padrão.", padrao(31960, 9931, "3196-0"))
+        Assert.Equal("3196-0 1", CStr(api.Executar("SELECT Conta_pcb + ' ' + CAST(Padrao_pcb AS VARCHAR) FROM PesBanco WHERE Pes_pcb = 31960")))
+    End Sub
 End Class
