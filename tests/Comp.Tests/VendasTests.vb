@@ -108,12 +108,12 @@ Public Class VendasTests
     ''' <summary>
     ''' An instalment's calculated value (048 AmbienteCalculoParcelas over 006 RotinasCalcParcela, as 018 GerVenda's
     ''' RetornarParcelasReajustadasVenda and …Proposta calculate each row for the routes Recebiveis/ParcelasECobrancasDoCliente
-    ''' (whose query reads a view the stand-in lacks) and Proposta/ConsultarPropostaPorId): paid within the grace
-    ''' days it is its value; after them it takes the fine and simple late interest by day from the due date itself, or by
-    ''' month (months crossed plus one) when the sale counts late interest monthly.
+    ''' (whose query reads a view the stand-in lacks) and Proposta/ConsultarPropostaPorId, whose test has the fine and late
+    ''' interest by day): paid within the grace days it is its value; after them, when the sale counts late interest
+    ''' monthly, it takes the fine and the interest by month (months crossed plus one).
     ''' </summary>
     <Fact>
-    Public Sub ParcelaPagaDepoisDaCarenciaLevaMultaEJurosDeAtrasoPorDiaOuPorMes()
+    Public Sub ParcelaPagaNaCarenciaSemAcrescimoEDepoisComJurosDeAtrasoPorMes()
         Dim colunas As New Dictionary(Of String, Object) From {
             {"Empresa_Ven", 28500}, {"Obra_Ven", "CP1"}, {"Num_ven", 1}, {"Tipo_Prc", "P"}, {"IdxReaj_Prc", "R$"}, {"NumParc_prc", 1}, {"NumParcGer_prc", 1},
             {"Cod_tv", "M"}, {"freq_tv", 1}, {"TipoInt_tv", "M"}, {"Interv_tv", 1}, {"dia_tv", 0}, {"TipoCont_tv", ""}, {"inicio_tv", 0}, {"util_tv", 0},
@@ -145,7 +145,6 @@ Public Class VendasTests
                        End Function
 
         Assert.Equal("1000 = multa 0 + juros 0", calcular(#6/5/2024#, False))
-        Assert.Equal("1027 = multa 20 + juros 7", calcular(#6/10/2024#, False))
         Assert.Equal("1040 = multa 20 + juros 20", calcular(#7/10/2024#, True))
     End Sub
 End Class
