@@ -294,7 +294,7 @@ Public Class Enumeradores
     ''' </summary>
     Public Enum TipoCategoria
         CategoriasDeEstagio = 1
-        CategoriasDePropostaDeTerreno = 2
+        CategoriasDePropostaDeTerreno = 5
     End Enum
 #End Region
 

@@ -956,9 +956,6 @@ Imports Talledex.UAU.DAL
                         'Não foi aprovada
                         'Excluir estágio automático
                         repEstagioTerreno = New EstagioTerreno
-                        ' Removal looks up the literal type 5, while creation below passes
-                        ' CategoriasDePropostaDeTerreno. The two pair up only if that enum value
-                        ' is 5.
                         repEstagioTerreno = RetornaEstagioAutomaticoDoTerreno(5, propostaInfo.CodTerr_Of)
                         If repEstagioTerreno.RowCount > 0 Then
                             ' This goes through the delete permission check, and its result is not

@@ -128,4 +128,26 @@ Public Class TerrenoTests
         End Try
         Assert.Equal(2, CInt(api.Executar("SELECT COUNT(*) FROM Terreno WHERE Codigo_Terr IN ('31812', 'L319') AND Descricao_Terr = 'Gleba web'")))
     End Sub
+
+    ''' <summary>
+    ''' A proposal saved approved gives the plot the active general stage of type 5 as its automatic stage; saved again not
+    ''' approved, the plot's automatic stage of type 5 is removed.
+    ''' </summary>
+    <Fact>
+    Public Sub PropostaAprovadaDaOEstagioAutomaticoQueADesaprovacaoRemove()
+        api.Permitir("VBTERRENO")
+        api.Executar("INSERT INTO Pessoas (Cod_pes, Nome_pes) VALUES (31990, 'Ofertante 31990')")
+        api.Executar("INSERT INTO Terreno (Codigo_Terr, Descricao_Terr) VALUES ('T31990', 'Gleba 31990')")
+        api.Executar("INSERT INTO EstagioGeralTerreno (Codigo_EstGTerr, Descricao_EstGTerr, AtInat_EstGTerr, Tipo_EstGTerr) VALUES ('E31990', 'Proposta aprovada', 0, 5)")
+        Dim gravar = Function(num As Integer, aprovado As Integer) CInt(api.Postar("Terreno/GravarPropostaDoTerreno", "{""info_proposta"":{""codterr_of"":""T31990"",""num_of"":" & num & ",""codofertante_of"":31990," &
+            """valormetro_of"":120,""proposta_of"":""Proposta 31990"",""aprovado_of"":" & aprovado & ",""tipoproposta_of"":0,""valorproposta_of"":240000},""usuario_logado"":""""}"))
+        Try
+            Dim numero = gravar(0, 1)
+            Assert.Equal("E31990 5", CStr(api.Executar("SELECT CodEstagio_EstTerr + ' ' + CAST(Tipo_EstTerr AS VARCHAR(3)) FROM EstagioTerreno WHERE CodTerr_EstTerr = 'T31990'")))
+            gravar(numero, 0)
+            Assert.Equal(0, CInt(api.Executar("SELECT COUNT(*) FROM EstagioTerreno WHERE CodTerr_EstTerr = 'T31990'")))
+        Finally
+            api.Executar("DELETE FROM EstagioGeralTerreno WHERE Codigo_EstGTerr = 'E31990'")
+        End Try
+    End Sub
 End Class
