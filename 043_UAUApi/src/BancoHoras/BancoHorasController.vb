@@ -75,13 +75,14 @@ Public Class BancoHorasController
                     Return ResponseHandler.OkResultadoExecusao(ResultadoOperacao, "")
                 End If
 
-                ' The employee code is looked up once per item from company, site and registration
-                ' number. The hour quantity is made positive with Math.Abs, so whether it is a
-                ' credit or a debit comes only from Tipo. New entries start with Status 0.
+                ' The employee code and record number are looked up once per item from company, site
+                ' and registration number. The hour quantity is made positive with Math.Abs, so
+                ' whether it is a credit or a debit comes only from Tipo. New entries start with Status 0.
                 le_bancodehoras_c = request.ListaBancoHoras.AsEnumerable().Select(Function(item) New EntidadeBancoDeHora With {
                                                                                        .Empresa = item.Empresa,
                                                                                        .Obra = item.Obra,
                                                                                        .CodFuncionario = Gerbancohoras.BuscarCodFuncionarioPorEmpresaObraMatricula(item.Empresa, item.Obra, CStr(item.Matricula)),
+                                                                                       .NumCapRH = (From p In New GerCapacitacao().ConsultarFuncPorEmpresaObraMatricula(item.Empresa, item.Obra, CStr(item.Matricula)).GetDataSet().Tables(0).AsEnumerable() Select CInt(p("Num_CapRH"))).FirstOrDefault(),
                                                                                        .MatriculaFuncionario = CStr(item.Matricula),
                                                                                        .MesFolha = item.MesFolha,
                                                                                        .QuantidadeHoras = Math.Abs(Gerbancohoras.RetornarQtdeHorasLancamento(item.HorasMinutosLanc)),
