@@ -23,18 +23,29 @@ Public Class BancoHorasTests
                      texto.Split({vbCrLf}, StringSplitOptions.RemoveEmptyEntries))
     End Sub
 
-    ''' <summary>An entry posted after the 12th of its month passes the format check (the site's dates are day first) and is taken to the employee found by company, work and registration: the answer names the employee.</summary>
+    ''' <summary>
+    ''' An entry posted after the 12th of its month passes the format check (the site's dates are day first) and, for an
+    ''' employee of a union whose hour bank is in force for the company, is stored on the employee's record found by
+    ''' company, work and registration: the next sequence, its type, hours and minutes, and the union's bank.
+    ''' </summary>
     <Fact>
-    Public Sub LancamentoDoDiaVintePassaOFormatoEChegaAoFuncionario()
+    Public Sub LancamentoDoDiaVinteGravadoNoRegistroDoFuncionario()
         api.Permitir("FLMOVBANCOHORA")
-        api.Executar("INSERT INTO Pessoas (Cod_pes, Nome_pes) VALUES (7500, 'ANA DO BANCO')")
-        api.Executar("INSERT INTO CapacitacaoRH (Num_CapRH, CodPes_CapRH, Empresa_CapRH, Obra_CapRH, MatFunc_CapRH) VALUES (7501, 7500, 7500, 'BH750', '7500')")
+        api.Executar("INSERT INTO Pessoas (Cod_pes, Nome_pes) VALUES (32400, 'ANA DO BANCO')")
+        api.Executar("INSERT INTO EmpRH (Empresa_erh, DataUltMes_erh) VALUES (32400, '2024-04-01')")
+        api.Executar("INSERT INTO CapacitacaoRH (Num_CapRH, CodPes_CapRH, Empresa_CapRH, Obra_CapRH, MatFunc_CapRH, CodPesSind_CapRh, CodSitF_CapRH, DtAdimissao_CapRH) " &
+                     "VALUES (32401, 32400, 32400, 'BH324', '32400', 32402, '0', '2024-01-02')")
+        api.Executar("INSERT INTO BancoHoraSindicato (CodBch_bhs, CodSind_bhs, CodEmp_bhs, DataInicio_bhs) VALUES (32403, 32402, 32400, '2024-01-01')")
+        api.Executar("INSERT INTO CapRHBancoHoras (NumSeq_CapRhBH, NumCapRh_CapRhBH, DataFolha_CapRhBH, TipoLanc_CapRhBH, Quantidade_CapRhBH) VALUES (1, 32401, '2024-04-01', 1, 1)")
 
         Dim resposta = api.Cliente.PostAsync("api/v1/BancoHoras/LancarBancoHorasFuncionario", New StringContent(
-            "{""ListaBancoHoras"":[{""Empresa"":7500,""Obra"":""BH750"",""Tipo"":0,""Matricula"":7500,""MesFolha"":""01/05/2024""," &
+            "{""ListaBancoHoras"":[{""Empresa"":32400,""Obra"":""BH324"",""Tipo"":0,""Matricula"":32400,""MesFolha"":""01/05/2024""," &
             """HorasMinutosLanc"":""02:30"",""DataLancamento"":""2024-05-20T08:00:00""}]}", Text.Encoding.UTF8, "application/json")).Result
 
-        Assert.StartsWith("Funcionário : 7500 - ANA DO BANCO" & vbCrLf & "Mês folha : 05/2024", resposta.Content.ReadAsStringAsync().Result)
+        Assert.Equal(HttpStatusCode.OK, resposta.StatusCode)
+        Assert.Equal(2.5, CDbl(api.Executar("SELECT Quantidade_CapRhBH FROM CapRHBancoHoras WHERE NumCapRh_CapRhBH = 32401 AND NumSeq_CapRhBH = 2 AND TipoLanc_CapRhBH = 0 " &
+            "AND HorasLanc_CapRhBH = 2 AND MinutosLanc_CapRhBH = 30")))
+        Assert.Equal(api.Executar("SELECT Num_bhs FROM BancoHoraSindicato WHERE CodSind_bhs = 32402"), api.Executar("SELECT NumBhs_CapRhBH FROM CapRHBancoHoras WHERE NumCapRh_CapRhBH = 32401 AND NumSeq_CapRhBH = 2"))
     End Sub
 
     ''' <summary>
