@@ -224,4 +224,30 @@ Public Class BoletoServicesTests
 
         Assert.Equal({"14/030600 150.25 Ana 30600 Emp 30600 B3060 30600"}, boleto.Select(Function(b) $"{b("NossoNum_Bol")} {CDbl(b("ValDoc_Bol")).ToString(Globalization.CultureInfo.InvariantCulture)} {b("Nome_pes")} {b("Desc_emp")} {b("ObraPrc_Rea")} {b("NumVendPrc_Rea")}"))
     End Sub
+
+    ''' <summary>
+    ''' A booklet mixing a digital intermediary's slip with standard ones is refused as a whole; a hybrid slip whose Pix QR code
+    ''' is not there yet is left out first, so with the intermediary's slip so left out the standard one's booklet is made.
+    ''' </summary>
+    <Fact>
+    Public Sub CarneRecusadoComIntermediarioDigitalEntreBoletosPadrao()
+        api.Executar("INSERT INTO Empresas (Codigo_emp, Desc_emp, CGC_emp, TipoInsc_emp) VALUES (31000, 'Carne 31000', '31000000000100', 1)")
+        api.Executar("INSERT INTO Pessoas (Cod_pes, Nome_pes, Tipo_pes, Cpf_pes) VALUES (31000, 'Rui', 0, '31000000001')")
+        api.Executar("INSERT INTO Bancos (Numero_banco, Nome_banco) VALUES (31000, 'Banco 31000')")
+        For Each boleto In {(31000, "NULL"), (31001, "31001")}
+            api.Executar("INSERT INTO Boleto (SeuNum_Bol, Banco_Bol, ClienteVen_Bol, Empresa_bol, Ididc_bol, DataGera_bol, DataEmis_Bol, DataVenc_bol, ValDoc_Bol, ValCobrado_bol, ValDesconto_bol, ValDeducao_Bol, " &
+                         $"ValMoraMulta_Bol, ValAcrescimo_Bol, CampoLivre_Bol, NossoNum_Bol, InstrucaoImp_Bol) VALUES ({boleto.Item1}, 31000, 31000, 31000, {boleto.Item2}, '2024-01-05', '2024-01-05', " &
+                         $"'2024-02-10', 100.5, 0, 0, 0, 0, 0, '1234567890123456789012345', '14/{boleto.Item1}', '')")
+            api.Executar($"INSERT INTO RecebAuto (SeuNum_Rea, Banco_Rea, Empresa_rea, ObraPrc_Rea, NumVendPrc_Rea) VALUES ({boleto.Item1}, 31000, 31000, 'B3100', 1)")
+        Next
+        Dim carne = Function() api.Cliente.PostAsync("api/v1/BoletoServices/GerarPDFCarne", New StringContent("{""filtroChavesBoleto"": [{""banco"": 31000, ""seuNumero"": 31000}, {""banco"": 31000, " &
+                        """seuNumero"": 31001}], ""CarneTresBoletosPaginaNaVertical"": true, ""CarneDoisBoletosPaginaNaHorizontal"": false}", Text.Encoding.UTF8, "application/json")).Result
+
+        Dim misto = carne()
+        Assert.Equal(Net.HttpStatusCode.BadRequest, misto.StatusCode)
+        Assert.Contains("alguns boletos informados são intermediário digital e outros não", misto.Content.ReadAsStringAsync().Result)
+        api.Executar("INSERT INTO BoletoHibrido (Banco_bhc, SeuNum_bhc, PixCopiaCola_bhc) VALUES (31000, 31001, NULL)")
+        Dim pdf = Convert.FromBase64String(CStr(JArray.Parse(carne().Content.ReadAsStringAsync().Result)(0)("carne")))
+        Assert.StartsWith("%PDF", Text.Encoding.ASCII.GetString(pdf, 0, 4))
+    End Sub
 End Class
