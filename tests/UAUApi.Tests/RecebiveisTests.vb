@@ -100,4 +100,27 @@ Public Class RecebiveisTests
         Assert.Contains("Não existe parcela em contas a receber com os parâmetros informados.", alterar(2, meio("Deposito 28300")))
         Assert.Equal(meio("Deposito 28300"), CInt(api.Executar("SELECT NumMdrPreferencial_prc FROM ContasReceber WHERE Empresa_prc = 28300")))
     End Sub
+
+    ''' <summary>
+    ''' A client's instalments come only with their open slips (a slip settled, Status_Rea not 0, is left out) and their active Pix
+    ''' charges (another status, left out); a slip with a Pix part is told as such, and one slip of two instalments as grouped.
+    ''' </summary>
+    <Fact>
+    Public Sub SoBoletosEmAbertoEPixAtivosVemComAsParcelas()
+        api.Executar("INSERT INTO Pessoas (Cod_pes, Nome_pes, Cpf_pes) VALUES (31010, 'Cliente 31010', '31010310101')")
+        api.Executar("INSERT INTO Vendas (Empresa_ven, Obra_Ven, Num_Ven, Cliente_Ven, Status_Ven) VALUES (31010, 'RC31', 1, 31010, 0)")
+        api.Executar("INSERT INTO VendaClientes (Empresa_cven, Obra_CVen, Num_CVen, Cliente_CVen, Tipo_cven) VALUES (31010, 'RC31', 1, 31010, 0)")
+        api.Executar("INSERT INTO ContasReceber (Empresa_prc, Obra_Prc, NumVend_prc, NumParc_Prc, Tipo_Prc, NumParcGer_Prc, Valor_Prc, Data_Prc) VALUES " &
+            "(31010, 'RC31', 1, 1, 'P', 1, 500, '2031-02-10'), (31010, 'RC31', 1, 2, 'P', 2, 600, '2031-03-10')")
+        api.Executar("INSERT INTO Boleto (SeuNum_Bol, Banco_Bol, DataVenc_bol, ValDoc_Bol) VALUES (31010, 31010, '2031-02-10', 1100), (31011, 31010, '2031-02-10', 500)")
+        api.Executar("INSERT INTO BoletoHibrido (Banco_bhc, SeuNum_bhc, PixCopiaCola_bhc) VALUES (31010, 31010, 'pix')")
+        api.Executar("INSERT INTO RecebAuto (SeuNum_Rea, Banco_Rea, NumParcPrc_Rea, TipoPrc_Rea, NumParcGerPrc_Rea, Empresa_rea, ObraPrc_Rea, NumVendPrc_Rea, Status_Rea) VALUES " &
+            "(31010, 31010, 1, 'P', 1, 31010, 'RC31', 1, 0), (31010, 31010, 2, 'P', 2, 31010, 'RC31', 1, 0), (31011, 31010, 1, 'P', 1, 31010, 'RC31', 1, 1)")
+        api.Executar("INSERT INTO PixTransacaoCob (Txid_Ptc, BancoPixEmissor_ptc, StatusPixCob_Ptc, DataVencimento_Ptc, ValorTotalCob_Ptc) VALUES ('TX31010', 31010, 2, '2031-03-10', 600)")
+        api.Executar("INSERT INTO PixTransacaoCobParcelas (Id_Ptc, Obra_Ptcp, NumVend_Ptcp, NumParc_Ptcp, Tipo_Ptcp, NumParcGer_Ptcp, Empresa_Ptcp) SELECT Id_Ptc, 'RC31', 1, 2, 'P', 2, 31010 FROM PixTransacaoCob WHERE Txid_Ptc = 'TX31010'")
+
+        Dim parcelas = JArray.Parse(api.Postar("Recebiveis/ParcelasECobrancasDoCliente", "{""Cpf"":""31010310101"",""ValorReajustado"":false}")).Single()("ParcelasVenda")
+        Assert.Equal("1: 31010 True True / 2: 31010 True True", String.Join(" / ", parcelas.Select(Function(p) $"{p("NumParcela")}:" &
+            String.Concat(p("BoletoParcela").Select(Function(b) $" {b("SeuNumero")} {b("Bolecode")} {b("Agrupado")}")) & String.Concat(p("PixParcela").Select(Function(x) $" pix {x("Txid")}")))))
+    End Sub
 End Class
