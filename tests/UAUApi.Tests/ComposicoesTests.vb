@@ -126,4 +126,23 @@ Public Class ComposicoesTests
         Assert.Equal(CInt(api.Executar("SELECT COUNT(*) FROM Composicoes")), composicoes.Count)
         Assert.Subset(composicoes.Select(Function(c) CStr(c("Cod_comp"))).ToHashSet(), New HashSet(Of String) From {"C23031", "C23032"})
     End Sub
+
+    ''' <summary>
+    ''' In a batch update, a composition not registered and one given an inactive unit are refused, each named with its reason,
+    ''' while the valid one beside them is saved.
+    ''' </summary>
+    <Fact>
+    Public Sub ComposicaoInexistenteOuComUnidadeInativaRecusadaNoLoteEAValidaGravada()
+        api.Permitir("OBCOMGER")
+        api.Executar("INSERT INTO Unidade (Cod_Un, Descricao_Un, AtInat_Un) VALUES ('U3102', 'Inativa 31020', 1)")
+        api.Executar("INSERT INTO Composicoes (Cod_comp, Descr_comp, Unid_comp, Custo_comp, Status_comp) VALUES ('C31020', 'Reboco 31020', 'M2', 'D', 0), ('C31021', 'Piso 31021', 'M2', 'D', 0)")
+        Dim resposta = api.Cliente.PostAsync("api/v1/Composicoes/AtualizarComposicoes", New StringContent("{""listaComposicoesAtualizar"":[{""codigo"":""C31020"",""descricao"":""Reboco novo 31020""}," &
+            "{""codigo"":""C31099"",""descricao"":""Nova 31099""},{""codigo"":""C31021"",""unidade"":""U3102""}]}", Text.Encoding.UTF8, "application/json")).Result
+
+        Assert.Equal(HttpStatusCode.BadRequest, resposta.StatusCode)
+        Dim texto = resposta.Content.ReadAsStringAsync().Result
+        Assert.Contains("O código 'C31099' não existe no cadastro de composições.", texto)
+        Assert.Contains("A unidade 'U3102' está inativa no cadastro de unidades.", texto)
+        Assert.Equal("Reboco novo 31020|M2", api.Executar("SELECT Descr_comp + '|' + (SELECT Unid_comp FROM Composicoes WHERE Cod_comp = 'C31021') FROM Composicoes WHERE Cod_comp = 'C31020'"))
+    End Sub
 End Class
