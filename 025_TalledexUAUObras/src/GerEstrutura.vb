@@ -553,11 +553,13 @@ Public Class GerEstrutura : Implements IDisposable
                 .Where.CodEstru_Est.Value = codEstrutura
 
                 ' With "0", every row of the structure is deleted, including the header. Any other
-                ' sequence deletes the rows that begin with it, so "1.2" also removes "1.2.1" and
-                ' "1.2.2".
+                ' sequence is deleted with the rows under it, so "1.2" also removes "1.2.1" and
+                ' "1.2.2", but "1" leaves "10".
                 If sequencia <> "0" Then
+                    .Where.Sequencia_Est.Value = sequencia
+                    .Query.DeleteFromQuery("AND")
                     .Where.Sequencia_Est.Operator = WhereParameter.Operand.BeginsLike
-                    .Where.Sequencia_Est.Value = sequencia & "%"
+                    .Where.Sequencia_Est.Value = sequencia & ".%"
                 End If
 
                 .Query.DeleteFromQuery("AND")

@@ -124,4 +124,24 @@ Public Class EstruturaTests
         Assert.Equal(Net.HttpStatusCode.BadRequest, aspas.StatusCode)
         Assert.Contains("A descrição da estrutura não deve conter os caracteres", aspas.Content.ReadAsStringAsync().Result)
     End Sub
+
+    ''' <summary>
+    ''' Deleting a structure's sequence deletes it with the levels under it, not a sibling whose number begins with the same
+    ''' digits (10 beside 1); a sequence the structure does not hold is refused.
+    ''' </summary>
+    <Fact>
+    Public Sub SequenciaExcluidaComSeusNiveisSemAIrmaDeMesmoInicio()
+        api.Permitir("GECODGER")
+        api.Executar("INSERT INTO ItensDeEstrutura (Codigo_cger, Desc_cger, AtInat_cger) VALUES ('E31030', 'Pavimento 31030', 0)")
+        Dim codigo = JObject.Parse(api.Postar("Estrutura/InserirEstrutura", "{""descricao"":""Estrutura 31030""}")).Value(Of Integer)("codigoEstrutura")
+        For Each sequencia In {"1", "1.1", "10"}
+            api.Postar("Estrutura/InserirItemNaEstrutura", "{""codigoEstrutura"":" & codigo & ",""sequencia"":""" & sequencia & """,""tipoEstrutura"":0,""codigoItem"":""E31030""}")
+        Next
+
+        api.Postar("Estrutura/ExcluirEstrutura", "{""codigoEstrutura"":" & codigo & ",""sequencia"":""1""}")
+        Assert.Equal("0,10", api.Executar($"SELECT MIN(Sequencia_Est) + ',' + MAX(Sequencia_Est) FROM Estruturas WHERE CodEstru_Est = {codigo}"))
+        Dim resposta = api.Cliente.PostAsync("api/v1/Estrutura/ExcluirEstrutura", New StringContent("{""codigoEstrutura"":" & codigo & ",""sequencia"":""2""}", Text.Encoding.UTF8, "application/json")).Result
+        Assert.Equal(Net.HttpStatusCode.BadRequest, resposta.StatusCode)
+        Assert.Contains("Estrutura não cadastrada. Verifique os dados informados!", resposta.Content.ReadAsStringAsync().Result)
+    End Sub
 End Class
