@@ -144,4 +144,30 @@ Public Class EstruturaTests
         Assert.Equal(Net.HttpStatusCode.BadRequest, resposta.StatusCode)
         Assert.Contains("Estrutura não cadastrada. Verifique os dados informados!", resposta.Content.ReadAsStringAsync().Result)
     End Sub
+
+    ''' <summary>
+    ''' An item of structure is refused when its code is taken (naming the item there) or its description holds | ; one a
+    ''' structure and a company's contract structure use is not deleted, and the answer names the structure and the contract.
+    ''' </summary>
+    <Fact>
+    Public Sub ItemDeEstruturaRepetidoOuComBarraRecusadoEUsadoEmContratoNaoExcluido()
+        api.Permitir("GECODGER")
+        Dim postar = Function(rota As String, corpo As String)
+                         Dim resposta = api.Cliente.PostAsync("api/v1/Estrutura/" & rota, New StringContent(corpo, Text.Encoding.UTF8, "application/json")).Result
+                         Assert.Equal(Net.HttpStatusCode.BadRequest, resposta.StatusCode)
+                         Return resposta.Content.ReadAsStringAsync().Result
+                     End Function
+        api.Postar("Estrutura/InserirItemDeEstrutura", "{""codigoItem"":""E31040"",""descricaoItem"":""Laje 31040""}")
+        Assert.Contains("O item de estrutura E31040 - Laje 31040 já encontra-se cadastrado.", postar("InserirItemDeEstrutura", "{""codigoItem"":""E31040"",""descricaoItem"":""Outra""}"))
+        Assert.Contains("A descrição do item de estrutura não deve conter os caracteres", postar("InserirItemDeEstrutura", "{""codigoItem"":""E31041"",""descricaoItem"":""Laje | 2""}"))
+
+        Dim codigo = JObject.Parse(api.Postar("Estrutura/InserirEstrutura", "{""descricao"":""Estrutura 31040""}")).Value(Of Integer)("codigoEstrutura")
+        api.Postar("Estrutura/InserirItemNaEstrutura", "{""codigoEstrutura"":" & codigo & ",""sequencia"":""1"",""tipoEstrutura"":0,""codigoItem"":""E31040""}")
+        api.Executar("INSERT INTO Empresas (Codigo_emp, Desc_emp) VALUES (31040, 'Empresa 31040')")
+        api.Executar("INSERT INTO EstruturaContrato (Empresa_est, Contrato_est, Item_est, Sequencia_est, CodItem_est) VALUES (31040, 7, 1, '1', 'E31040')")
+        Dim texto = CStr(JObject.Parse(postar("ExcluirItemDeEstrutura", "{""codigoItem"":""E31040""}"))("Descricao"))
+        Assert.Contains($"utilizado em estrutura.{vbLf}Estrutura(s):  {codigo} - Estrutura 31040.", texto)
+        Assert.Contains($"utilizado em estrutura de contrato.{vbLf}Empresa: 31040 -  Empresa 31040{vbLf}Contrato(s): 7", texto)
+        Assert.Equal(1, CInt(api.Executar("SELECT COUNT(*) FROM ItensDeEstrutura WHERE Codigo_cger IN ('E31040', 'E31041')")))
+    End Sub
 End Class
