@@ -416,4 +416,29 @@ Public Class OrcamentoTests
         Assert.Equal("C30401", api.Executar("SELECT Serv_pla FROM Planilha WHERE Empresa_pla = 30401"))
         Assert.Equal(0, CInt(api.Executar("SELECT COUNT(*) FROM CInsOrca WHERE Empresa_cio = 30401")))
     End Sub
+
+    ''' <summary>
+    ''' Deleting a sequence of a budget service's structure deletes it with the levels under it, not a sibling whose number begins
+    ''' with the same digits (10 beside 1); a sequence the service's follow-up counts on is not deleted, and the answer says why.
+    ''' </summary>
+    <Fact>
+    Public Sub EstruturaExcluidaSemAIrmaDeMesmoInicioEComAcompanhamentoRecusada()
+        api.Executar("INSERT INTO Planilha (Empresa_pla, Obra_pla, NumOrca_pla, Serv_pla, Item_pla, Qdade_pla) VALUES (31050, 'O3105', 1, 'S3105', '01', 10)")
+        api.Executar("INSERT INTO ItensDeEstrutura (Codigo_cger, Desc_cger, AtInat_cger) VALUES ('E31050', 'Bloco', 0)")
+        api.Executar("INSERT INTO Orcamento (Empresa_orc, Obra_orc, Cod_orc, Desc_orc, Calculado_orc) VALUES (31050, 'O3105', 1, 'Torre', 1)")
+        api.Executar("INSERT INTO PlanilhaAcServico (Empresa_pas, Obra_pas, NumOrca_pas, Serv_pas, Item_pas, Sequencia_pas, Periodo_pas, Num_pas, Qtde_pas) VALUES (31050, 'O3105', 1, 'S3105', '01', '2.1', '2024-03-01', 1, 1)")
+        Dim chave = """empresa"":31050,""obra"":""O3105"",""numOrcamento"":1,""item"":""01"",""servico"":""S3105"""
+        Dim estruturas = String.Join(",", {("1", 0), ("1.1", 1), ("10", 0), ("2", 0), ("2.1", 1)}.Select(Function(e) $"{{{chave},""sequencia"":""{e.Item1}"",""tipoEstrutura"":{e.Item2},""codigo"":""E31050"",""qtde"":{e.Item2},""valor"":{e.Item2}}}"))
+        api.Postar("Orcamento/InserirEstruturaServicoDeOrcamento", $"{{""EstruturasDeServicoDeOrcamento"":[{estruturas}]}}")
+        Dim excluir = Function(sequencia As String) api.Cliente.PostAsync("api/v1/Orcamento/ExcluirEstruturaServicoDeOrcamento", New StringContent(
+            $"{{""EstruturasDeServicoDeOrcamento"":[{{{chave},""sequencia"":""{sequencia}""}}]}}", Text.Encoding.UTF8, "application/json")).Result
+
+        Assert.Equal(Net.HttpStatusCode.OK, excluir("1").StatusCode)
+        Dim sequencias = Function() CStr(api.Executar("SELECT MIN(Sequencia_eo) + ' ' + MAX(Sequencia_eo) + ' ' + CAST(COUNT(*) AS VARCHAR(3)) FROM EstruturaOrca WHERE Obra_eo = 'O3105'"))
+        Assert.Equal("10 2.1 3", sequencias())
+        Dim recusada = excluir("2.1")
+        Assert.Equal(Net.HttpStatusCode.BadRequest, recusada.StatusCode)
+        Assert.Contains("A estrutura possui acompanhamento e não poderá ser excluída.", recusada.Content.ReadAsStringAsync().Result)
+        Assert.Equal("10 2.1 3", sequencias())
+    End Sub
 End Class

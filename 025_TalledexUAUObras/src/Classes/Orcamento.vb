@@ -2394,9 +2394,11 @@ Public Class Orcamento
                 .Where.NumOrca_eo.Value = numOrcamento
                 .Where.Serv_eo.Value = servico
                 .Where.Item_eo.Value = item
-                ' The trailing % deletes the sequence and everything below it; for example, "1.2"
-                ' also matches "1.2.1" and "1.20".
-                .Where.Sequencia_eo.Value = sequencia + "%"
+                ' The sequence is deleted with everything below it: "1.2" also removes "1.2.1",
+                ' but not "1.20".
+                .Where.Sequencia_eo.Value = sequencia
+                .Query.DeleteFromQuery("AND")
+                .Where.Sequencia_eo.Value = sequencia + ".%"
                 .Where.Sequencia_eo.Operator = WhereParameter.Operand.Like
                 .Query.DeleteFromQuery("AND")
             End With
