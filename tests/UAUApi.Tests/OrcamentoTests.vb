@@ -441,4 +441,36 @@ Public Class OrcamentoTests
         Assert.Contains("A estrutura possui acompanhamento e não poderá ser excluída.", recusada.Content.ReadAsStringAsync().Result)
         Assert.Equal("10 2.1 3", sequencias())
     End Sub
+
+    ''' <summary>
+    ''' A budget service's structure lines are refused, each with its reason while the others of the request are put in: a sequence
+    ''' not of digits and dots, an item of structure not registered, a sequence already there; altering is refused for a level,
+    ''' for the values already stored, past the service's quantity and for a sequence not there.
+    ''' </summary>
+    <Fact>
+    Public Sub EstruturaDoServicoRecusadaNaInclusaoENaAlteracao()
+        api.Executar("INSERT INTO Planilha (Empresa_pla, Obra_pla, NumOrca_pla, Serv_pla, Item_pla, Qdade_pla) VALUES (31060, 'O3106', 1, 'S3106', '01', 10)")
+        api.Executar("INSERT INTO ItensDeEstrutura (Codigo_cger, Desc_cger, AtInat_cger) VALUES ('E31060', 'Bloco', 0)")
+        api.Executar("INSERT INTO Orcamento (Empresa_orc, Obra_orc, Cod_orc, Desc_orc, Calculado_orc) VALUES (31060, 'O3106', 1, 'Torre', 1)")
+        Dim enviar = Function(rota As String, linhas As (String, Integer, String, Integer)())
+                         Dim corpo = String.Join(",", linhas.Select(Function(e) "{""empresa"":31060,""obra"":""O3106"",""numOrcamento"":1,""item"":""01"",""servico"":""S3106""," &
+                             $"""sequencia"":""{e.Item1}"",""tipoEstrutura"":{e.Item2},""codigo"":""{e.Item3}"",""qtde"":{e.Item4},""valor"":{e.Item4}}}"))
+                         Dim resposta = api.Cliente.PostAsync("api/v1/Orcamento/" & rota, New StringContent($"{{""EstruturasDeServicoDeOrcamento"":[{corpo}]}}", Text.Encoding.UTF8, "application/json")).Result
+                         Assert.Equal(Net.HttpStatusCode.BadRequest, resposta.StatusCode)
+                         Return resposta.Content.ReadAsStringAsync().Result
+                     End Function
+
+        Dim inclusao = enviar("InserirEstruturaServicoDeOrcamento", {("1", 0, "E31060", 0), ("1.1", 1, "E31060", 3), ("1.2", 1, "E31060", 2), ("1a", 1, "E31060", 1), ("1.3", 1, "X31060", 1), ("1.1", 1, "E31060", 1)})
+        Assert.Contains("A sequência informada não está no padrão correto, deve possuir apenas números e pontos, verifique.", inclusao)
+        Assert.Contains("O item de estrutura X31060 não está cadastrado, verifique.", inclusao)
+        Assert.Contains("Essa estrutura já foi cadastrada no sistema, verifique.", inclusao)
+        Assert.Equal("1 1.2 3", api.Executar("SELECT MIN(Sequencia_eo) + ' ' + MAX(Sequencia_eo) + ' ' + CAST(COUNT(*) AS VARCHAR(3)) FROM EstruturaOrca WHERE Obra_eo = 'O3106'"))
+
+        Dim alteracao = enviar("AtualizarEstruturaServicoDeOrcamento", {("1", 0, "E31060", 1), ("1.1", 1, "E31060", 3), ("1.2", 1, "E31060", 9), ("3", 1, "E31060", 1)})
+        Assert.Contains("A estrutura informada é um nível e somente os itens podem ser alterados, verifique.", alteracao)
+        Assert.Contains("Os valores informados são os mesmos já cadastrados.", alteracao)
+        Assert.Contains("ficará maior que a quantidade do serviço S3106 no item 01, verifique.", alteracao)
+        Assert.Contains("A estrutura com a sequência 3 não existe para os dados de serviço informados, verifique.", alteracao)
+        Assert.Equal(2, CInt(api.Executar("SELECT Qtde_eo FROM EstruturaOrca WHERE Obra_eo = 'O3106' AND Sequencia_eo = '1.2'")))
+    End Sub
 End Class
