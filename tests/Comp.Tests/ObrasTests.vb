@@ -91,4 +91,32 @@ Public Class ObrasTests
         End While
         Assert.Equal({"01 FO1", "02 ", "03 FO1"}, meses.OrderBy(Function(m) m))
     End Sub
+
+    ''' <summary>
+    ''' A new composition (025 AtualizacaoComposicoesEmLote, as Composicoes/InserirComposicoes saves one under the signed-in user)
+    ''' is written with its quality row, the unit as registered; one whose code is taken, or given by an inactive user, is refused.
+    ''' </summary>
+    <Fact>
+    Public Sub ComposicaoNovaGravadaComSGQEARepetidaOuDeUsuarioInativoRecusada()
+        _banco.Executar("INSERT INTO Usuarios (Login_usr, Nome_usr, Status_usr) VALUES ('U31070', 'Ana', 0), ('U31071', 'Rui', 1);
+                         INSERT INTO UsrProg (User_up, Prog_up, Atrib_up) VALUES ('U31070', 'OBCOMGER', 126), ('U31071', 'OBCOMGER', 126);
+                         INSERT INTO Unidade (Cod_Un, Descricao_Un, AtInat_Un) VALUES ('M31', 'Metro 31070', 0)")
+        Dim gravar = Function(codigo As String, usuario As String)
+                         Dim modelo As New Talledex.UAU.Comp.ComposicoesModelo
+                         For Each campo In {("codigo", CObj(codigo)), ("descricao", "Pintura 31070"), ("unidade", "m31"), ("status", CByte(0)), ("statusConfirmacao", CByte(0)),
+                                            ("producaoDeEquipe", 1.0), ("tipoCusto", "d"), ("tipoComposicao", CByte(0)), ("usuario", usuario), ("dataCadastro", Date.Today)}
+                             modelo.SetValueColumn(campo.Item1, campo.Item2, True)
+                         Next
+                         Return New Talledex.UAU.Obras.AtualizacaoComposicoesEmLote().GravarComposicoesGeral(modelo).Mensagem
+                     End Function
+
+        Assert.Equal("", gravar("C31070", "u31070"))
+        Dim gravada As New DataTable
+        Using adaptador As New SqlClient.SqlDataAdapter("SELECT Descr_comp, Unid_comp, Custo_comp, UsrCad_comp, Controlar_Comp FROM Composicoes INNER JOIN ComposicoesSGQ ON CodComp_comp = Cod_comp WHERE Cod_comp = 'C31070'", _banco.Conexao)
+            adaptador.Fill(gravada)
+        End Using
+        Assert.Equal("Pintura 31070 M31 D U31070 False", String.Join(" ", gravada.Rows.Cast(Of DataRow)().Single().ItemArray))
+        Assert.Equal("O código 'C31070' já existe no cadastro de composições.", gravar("C31070", "U31070"))
+        Assert.Equal("O usuário 'U31071' está inativo.", gravar("C31071", "U31071"))
+    End Sub
 End Class
