@@ -145,4 +145,20 @@ Public Class ComposicoesTests
         Assert.Contains("A unidade 'U3102' está inativa no cadastro de unidades.", texto)
         Assert.Equal("Reboco novo 31020|M2", api.Executar("SELECT Descr_comp + '|' + (SELECT Unid_comp FROM Composicoes WHERE Cod_comp = 'C31021') FROM Composicoes WHERE Cod_comp = 'C31020'"))
     End Sub
+
+    ''' <summary>
+    ''' A batch update logs each composition it changes in one event of the batch (field, former and new value); a composition
+    ''' sent with the values it holds is left out of the log.
+    ''' </summary>
+    <Fact>
+    Public Sub AtualizacaoEmLoteRegistraNoEventoSoAsComposicoesAlteradas()
+        api.Permitir("OBCOMGER")
+        api.Executar("INSERT INTO Composicoes (Cod_comp, Descr_comp, Unid_comp, Custo_comp, Status_comp) VALUES ('C31090', 'Reboco 31090', 'M2', 'D', 0), ('C31091', 'Piso 31091', 'M2', 'D', 0)")
+        api.Postar("Composicoes/AtualizarComposicoes", "{""listaComposicoesAtualizar"":[{""codigo"":""C31090"",""descricao"":""Reboco novo 31090""},{""codigo"":""C31091"",""descricao"":""Piso 31091""}]}")
+
+        Dim evento = CStr(api.Executar("SELECT Objeto_ev + '|' + Evento_ev + '|' + Descricao_ev FROM Eventos WHERE Chave_ev = 'Composições Em Massa' AND Descricao_ev LIKE '%C31090%'"))
+        Assert.StartsWith("Composições|Alteração|", evento)
+        Assert.Contains($"Campo alterado: Descrição{vbLf}Valor anterior: Reboco 31090{vbLf}Valor atual: Reboco novo 31090", evento.Replace(vbCr, ""))
+        Assert.DoesNotContain("C31091", evento)
+    End Sub
 End Class
