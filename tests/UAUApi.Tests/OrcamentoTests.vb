@@ -473,4 +473,35 @@ Public Class OrcamentoTests
         Assert.Contains("A estrutura com a sequência 3 não existe para os dados de serviço informados, verifique.", alteracao)
         Assert.Equal(2, CInt(api.Executar("SELECT Qtde_eo FROM EstruturaOrca WHERE Obra_eo = 'O3106' AND Sequencia_eo = '1.2'")))
     End Sub
+
+    ''' <summary>
+    ''' A budget service's schedule is refused for a month already distributed and for a service of no quantity; a month
+    ''' with a follow-up is neither altered nor deleted. Each answer says why and the month keeps its quantity.
+    ''' </summary>
+    <Fact>
+    Public Sub CronogramaRecusadoRepetidoZeradoOuComAcompanhamento()
+        api.Permitir("OBORCOBR")
+        For Each comando In {
+            "INSERT INTO Empresas (Codigo_emp, Desc_emp) VALUES (31120, 'Cronograma 31120')",
+            "INSERT INTO Obras (Empresa_obr, Cod_obr, Descr_obr, Status_obr) VALUES (31120, 'O3112', 'Torre', 0)",
+            "INSERT INTO Orcamento (Empresa_orc, Obra_orc, Cod_orc, Desc_orc) VALUES (31120, 'O3112', 1, 'Torre')",
+            "INSERT INTO Planilha (Empresa_pla, Obra_pla, NumOrca_pla, Serv_pla, Item_pla, Qdade_pla, Descr_pla, Unid_pla) VALUES (31120, 'O3112', 1, 'S3112', '01', 10, 'Alvenaria', 'm2'), " &
+                "(31120, 'O3112', 1, 'S3113', '02', 0, 'Pintura', 'm2')",
+            "INSERT INTO PlanilhaAcServico (Empresa_pas, Obra_pas, NumOrca_pas, Serv_pas, Item_pas, Periodo_pas, Num_pas, Qtde_pas) VALUES (31120, 'O3112', 1, 'S3112', '01', '2024-01-01', 1, 2)"}
+            api.Executar(comando)
+        Next
+        Dim cronograma = Function(rota As String, item As String, servico As String, quantidade As Integer)
+                             Dim resposta = api.Cliente.PostAsync("api/v1/Orcamento/" & rota, New StringContent("{""usuario"":""API"",""empresa"":31120,""obra"":""O3112"",""numOrcamento"":1," &
+                                 $"""item"":""{item}"",""servico"":""{servico}"",""periodo"":""2024-01-01"",""quantidade"":{quantidade}}}", Text.Encoding.UTF8, "application/json")).Result
+                             Return $"{CInt(resposta.StatusCode)} {resposta.Content.ReadAsStringAsync().Result}"
+                         End Function
+
+        Assert.StartsWith("200", cronograma("InserirPlanilhaCronograma", "01", "S3112", 4))
+        Assert.Contains("Já existe distribuição no cronograma para o período informado.", cronograma("InserirPlanilhaCronograma", "01", "S3112", 4))
+        Assert.Contains("A quantidade total do serviço está zerada.", cronograma("InserirPlanilhaCronograma", "02", "S3113", 1))
+        For Each rota In {"AlterarPlanilhaCronograma", "ExcluirPlanilhaCronograma"}
+            Assert.Contains("Ação inválida. Existe(m) acompanhamento(s) no serviço ou estrutura.", cronograma(rota, "01", "S3112", 5))
+        Next
+        Assert.Equal("1 4", CStr(api.Executar("SELECT CAST(COUNT(*) AS VARCHAR(3)) + ' ' + CAST(CAST(SUM(Qtde_plm) AS INT) AS VARCHAR(10)) FROM PlanilhaCronograma WHERE Empresa_plm = 31120")))
+    End Sub
 End Class
