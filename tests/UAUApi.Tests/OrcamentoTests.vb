@@ -504,4 +504,37 @@ Public Class OrcamentoTests
         Next
         Assert.Equal("1 4", CStr(api.Executar("SELECT CAST(COUNT(*) AS VARCHAR(3)) + ' ' + CAST(CAST(SUM(Qtde_plm) AS INT) AS VARCHAR(10)) FROM PlanilhaCronograma WHERE Empresa_plm = 31120")))
     End Sub
+
+    ''' <summary>
+    ''' Inputs put in a budget's compositions are refused for an input or a service not registered, a service the budget lacks,
+    ''' and a charge (encargo) that another composition of the budget already holds as its charge, each with its reason.
+    ''' </summary>
+    <Fact>
+    Public Sub InsumosRecusadosInexistentesForaDoOrcamentoOuEncargoDeOutraComposicao()
+        api.Permitir("OBORCOBR")
+        For Each comando In {
+            "INSERT INTO Empresas (Codigo_emp, Desc_emp) VALUES (31130, 'Insumos 31130')",
+            "INSERT INTO Obras (Empresa_obr, Cod_obr, Descr_obr, Status_obr) VALUES (31130, 'O3113', 'Torre', 0)",
+            "INSERT INTO Orcamento (Empresa_orc, Obra_orc, Cod_orc, Desc_orc) VALUES (31130, 'O3113', 1, 'Torre')",
+            "INSERT INTO Composicoes (Cod_comp, Descr_comp, Unid_comp, Prod_comp, Custo_comp, CivilPes_comp, AtInat_comp) VALUES ('C31130', 'Alvenaria', 'm2', 1, 'D', 0, 0), " &
+                "('C31131', 'Reboco', 'm2', 1, 'D', 0, 0), ('C31132', 'Forro', 'm2', 1, 'D', 0, 0)",
+            "INSERT INTO InsumosGeral (Cod_ins, Descr_ins, Unid_ins, Preco_ins, Tipo_ins, Encargo_ins, AtInat_ins) VALUES ('I31130', 'Pedreiro', 'h', 20, 1, 0, 0)",
+            "INSERT INTO UnidInsumoGeral (CodIns_UnIns, CodUn_UnIns, Padrao_UnIns) VALUES ('I31130', 'h', 1)",
+            "INSERT INTO Planilha (Empresa_pla, Obra_pla, NumOrca_pla, Serv_pla, Item_pla, Qdade_pla) VALUES (31130, 'O3113', 1, 'C31130', '01', 10), (31130, 'O3113', 1, 'C31131', '02', 10)",
+            "INSERT INTO CInsOrca (Empresa_cio, Obra_cio, NumOrca_cio, Comp_cio, Ins_cio, Coef_cio, Preco_cio, Tipo_cio, Encargo_cio) VALUES (31130, 'O3113', 1, 'C31131', 'I31130', 2, 20, 1, 1)"}
+            api.Executar(comando)
+        Next
+        Dim insumo = Function(composicao As String, codigo As String, encargo As Integer) New With {.empresa = 31130, .obra = "O3113", .orcamento = 1, .composicao = composicao,
+            .insumo = codigo, .usuario = "API", .quantidade = 2, .tipoInsumo = 1, .encargo = encargo}
+        Dim resposta = api.Cliente.PostAsync("api/v1/Orcamento/InserirInsumoOrcamento", New StringContent(JsonConvert.SerializeObject(New With {.InsumosOrcamento = {
+            insumo("C31130", "I31139", 0), insumo("C31139", "I31130", 0), insumo("C31132", "I31130", 0), insumo("C31130", "I31130", 1)}}), Text.Encoding.UTF8, "application/json")).Result
+        Dim texto = resposta.Content.ReadAsStringAsync().Result
+
+        Assert.Equal(Net.HttpStatusCode.BadRequest, resposta.StatusCode)
+        Assert.Contains("O insumo: I31139 é inexistente na base de dados.", texto)
+        Assert.Contains("O serviço: C31139 é inexistente na base de dados.", texto)
+        Assert.Contains("O serviço: C31132 inexistente no orçamento.", texto)
+        Assert.Contains("Ação inválida. O insumo consta na composição 'C31131' que já possui insumo como encargo.", texto)
+        Assert.Equal(1, CInt(api.Executar("SELECT COUNT(*) FROM CInsOrca WHERE Empresa_cio = 31130")))
+    End Sub
 End Class
