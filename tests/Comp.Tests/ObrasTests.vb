@@ -119,4 +119,29 @@ Public Class ObrasTests
         Assert.Equal("O código 'C31070' já existe no cadastro de composições.", gravar("C31070", "U31070"))
         Assert.Equal("O usuário 'U31071' está inativo.", gravar("C31071", "U31071"))
     End Sub
+
+    ''' <summary>
+    ''' A budget service (025 Orcamento, as Orcamento/ExcluirServicoOrcamento deletes one for the signed-in user) is not deleted
+    ''' with no user, nor while it has a follow-up or a schedule distribution; one with neither goes with its composition's inputs.
+    ''' </summary>
+    <Fact>
+    Public Sub ServicoDoOrcamentoSoExcluidoSemAcompanhamentoNemCronograma()
+        _banco.Executar("INSERT INTO Usuarios (Login_usr, Nome_usr, Status_usr) VALUES ('U31140', 'Ana', 0);
+                         INSERT INTO Orcamento (Empresa_orc, Obra_orc, Cod_orc, Desc_orc) VALUES (31140, 'O3114', 1, 'Torre');
+                         INSERT INTO Planilha (Empresa_pla, Obra_pla, NumOrca_pla, Serv_pla, Item_pla, Qdade_pla) VALUES (31140, 'O3114', 1, 'S31140', '01', 10), (31140, 'O3114', 1, 'S31141', '02', 10), (31140, 'O3114', 1, 'S31142', '03', 10);
+                         INSERT INTO PlanilhaAcServico (Empresa_pas, Obra_pas, NumOrca_pas, Serv_pas, Item_pas, Periodo_pas, Num_pas, Qtde_pas) VALUES (31140, 'O3114', 1, 'S31140', '01', '2024-01-01', 1, 2);
+                         INSERT INTO PlanilhaCronograma (Empresa_plm, Obra_plm, NumOrca_plm, Serv_plm, Item_plm, Periodo_plm, Qtde_plm) VALUES (31140, 'O3114', 1, 'S31141', '02', '2024-01-01', 3);
+                         INSERT INTO CInsOrca (Empresa_cio, Obra_cio, NumOrca_cio, Comp_cio, Ins_cio, Coef_cio, Preco_cio, Tipo_cio, Encargo_cio, TIns_cio, CivilPes_cio) VALUES (31140, 'O3114', 1, 'S31142', 'I31142', 2, 5, 3, 0, 0, 0)")
+        Dim excluir = Function(item As String, servico As String, usuario As String) New Talledex.UAU.Obras.Classes.Orcamento(31140, "O3114", 1, item, servico, usuario).ExcluirServicoOuItemOrcamento().Mensagem
+
+        Assert.Equal("O usuário deve ser informado, verifique.", excluir("03", "S31142", ""))
+        Assert.Equal("Este serviço não poderá ser excluído da planilha pois possui acompanhamento no cronograma, verifique.", excluir("01", "S31140", "U31140"))
+        Assert.Equal("O serviço S31141 possui distribuição no cronograma de orçamento, verifique.", excluir("02", "S31141", "U31140"))
+        Assert.Equal("", excluir("03", "S31142", "U31140"))
+        Dim restantes As New DataTable
+        Using adaptador As New SqlClient.SqlDataAdapter("SELECT Serv_pla FROM Planilha WHERE Empresa_pla = 31140 UNION ALL SELECT Ins_cio FROM CInsOrca WHERE Empresa_cio = 31140", _banco.Conexao)
+            adaptador.Fill(restantes)
+        End Using
+        Assert.Equal({"S31140", "S31141"}, restantes.Rows.Cast(Of DataRow)().Select(Function(r) CStr(r(0))).OrderBy(Function(c) c))
+    End Sub
 End Class
