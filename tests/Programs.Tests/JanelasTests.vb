@@ -75,6 +75,22 @@ Public Class JanelasTests
     End Sub
 
     <Fact>
+    Public Sub VelraVio_REGS_e_EXEC_por_nome_seguidos_de_outra_opcao()
+        Dim programa = VelraVioComComponentes()
+        ' The reference program, here echo: its output goes to its build log.
+        Dim config = Path.Combine(programa, "Config.json")
+        File.WriteAllText(config, File.ReadAllText(config).Replace("""ExecutarReferencias"": false", """ExecutarReferencias"": true").Replace("""ProgramaReferencias"": null",
+            """ProgramaReferencias"": {""NomeComando"": ""Regs"", ""Tipo"": ""BAT"", ""Projeto"": ""/bin/echo"", ""Saida"": ""regs.txt""}"))
+        Rodar(programa, Path.Combine(programa, "VelraVio.exe"), "/REGS:S;1 /EXEC:fixo /DEBUG")
+        ' REGS:S;1 runs the reference program in mode 1 first.
+        Assert.Contains("/M;1;RELEASE;10;0", File.ReadAllText(Path.Combine(programa, "logCompiler", "Regs_tmp.txt")))
+        ' The name is found in any case, among the fixed components too, which keep their version.
+        Assert.Contains("AssemblyFileVersion(""3.0.0.0"")", File.ReadAllText(Path.Combine(programa, "Fixo", "Properties\AssemblyInfo.cs")))
+        Assert.Contains("Fixo.csproj /p:Configuration=Debug", File.ReadAllText(Path.Combine(programa, "logCompiler", "Fixo_tmp.txt")))
+        Assert.False(File.Exists(Path.Combine(programa, "logCompiler", "Exemplo_tmp.txt")))
+    End Sub
+
+    <Fact>
     Public Sub VelraVio_EXEC_NET_e_EXEC_FIX_separam_os_componentes_de_versao_fixa()
         Dim programa = VelraVioComComponentes()
         ' NET takes the next version of each .NET component whose version is not fixed.

@@ -220,7 +220,7 @@ namespace VelraVio.Controller
         {
             // Empty pieces come from the leading '/' and from doubled slashes.
             parametros = CompiladorHelpers.SISTEMA_LinhaComando.Split('/');
-            parametros = parametros.Where(x => !string.IsNullOrEmpty(x)).ToArray();
+            parametros = parametros.Select(x => x.Trim()).Where(x => !string.IsNullOrEmpty(x)).ToArray();
         }
 
         public string[] parametros { get; set; }
