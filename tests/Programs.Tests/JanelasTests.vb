@@ -74,13 +74,25 @@ Public Class JanelasTests
         Assert.False(File.Exists(Path.Combine(programa, "logCompiler", "Fixo_tmp.txt")))
     End Sub
 
+    ''' <summary>
+    ''' The copy above with a reference program in Config.json (echo, with the parameters "ajuste": what it is given
+    ''' goes to its build log), and the other changes given in pairs of old and new text.
+    ''' </summary>
+    Private Shared Function VelraVioComReferencias(ParamArray trocas() As String) As String
+        Dim programa = VelraVioComComponentes()
+        Dim config = Path.Combine(programa, "Config.json")
+        Dim texto = File.ReadAllText(config).Replace("""ExecutarReferencias"": false", """ExecutarReferencias"": true").Replace("""ProgramaReferencias"": null",
+            """ProgramaReferencias"": {""NomeComando"": ""Regs"", ""Tipo"": ""BAT"", ""Projeto"": ""/bin/echo"", ""Saida"": ""regs.txt"", ""Parametros"": ""ajuste""}")
+        For i = 0 To trocas.Length - 1 Step 2
+            texto = texto.Replace(trocas(i), trocas(i + 1))
+        Next
+        File.WriteAllText(config, texto)
+        Return programa
+    End Function
+
     <Fact>
     Public Sub VelraVio_REGS_e_EXEC_por_nome_seguidos_de_outra_opcao()
-        Dim programa = VelraVioComComponentes()
-        ' The reference program, here echo: its output goes to its build log.
-        Dim config = Path.Combine(programa, "Config.json")
-        File.WriteAllText(config, File.ReadAllText(config).Replace("""ExecutarReferencias"": false", """ExecutarReferencias"": true").Replace("""ProgramaReferencias"": null",
-            """ProgramaReferencias"": {""NomeComando"": ""Regs"", ""Tipo"": ""BAT"", ""Projeto"": ""/bin/echo"", ""Saida"": ""regs.txt""}"))
+        Dim programa = VelraVioComReferencias()
         Rodar(programa, Path.Combine(programa, "VelraVio.exe"), "/REGS:S;1 /EXEC:fixo /DEBUG")
         ' REGS:S;1 runs the reference program in mode 1 first.
         Assert.Contains("/M;1;RELEASE;10;0", File.ReadAllText(Path.Combine(programa, "logCompiler", "Regs_tmp.txt")))
@@ -88,6 +100,16 @@ Public Class JanelasTests
         Assert.Contains("AssemblyFileVersion(""3.0.0.0"")", File.ReadAllText(Path.Combine(programa, "Fixo", "Properties\AssemblyInfo.cs")))
         Assert.Contains("Fixo.csproj /p:Configuration=Debug", File.ReadAllText(Path.Combine(programa, "logCompiler", "Fixo_tmp.txt")))
         Assert.False(File.Exists(Path.Combine(programa, "logCompiler", "Exemplo_tmp.txt")))
+    End Sub
+
+    <Fact>
+    Public Sub VelraVio_Config_tentativas_e_parametros_fixos_do_MSBuild()
+        Dim programa = VelraVioComReferencias("""Tentativas"": 1", """Tentativas"": 2", """ParametrosfixoNET"": """"", """ParametrosfixoNET"": ""/m:1""")
+        Rodar(programa, Path.Combine(programa, "VelraVio.exe"), "/EXEC:Exemplo")
+        ' MSBuild gets the fixed parameters; a failed build runs the reference program with its own parameters before the next attempt.
+        Assert.Contains("Exemplo.csproj /p:Configuration=Release /m:1", File.ReadAllText(Path.Combine(programa, "logCompiler", "Exemplo_tmp.txt")))
+        Assert.Contains("ajuste", File.ReadAllText(Path.Combine(programa, "logCompiler", "Regs_tmp.txt")))
+        Assert.Contains("Ocorreu um erro ao compilar o Exemplo.", File.ReadAllText(Path.Combine(programa, "LogErros.txt")))
     End Sub
 
     <Fact>
