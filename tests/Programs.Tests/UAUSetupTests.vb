@@ -22,14 +22,31 @@ Public Class UAUSetupTests
     <Fact>
     Public Sub COPIARQ_copia_os_arquivos_para_o_destino()
         Dim pasta = PastaComArquivos()
-        Rodar(pasta, setup, "/COPIARQ /ID=0 /PO=orig /P=dest /Fleia.txt")
+        File.WriteAllText(Path.Combine(pasta, "dest", "leia.txt"), "antigo")
+        File.WriteAllText(Path.Combine(pasta, "orig", "comp.ocx"), "ocx")
+        Dim saidaTexto = Rodar(pasta, setup, "/COPIARQ /ID=0 /PO=orig /P=dest /Ffalta.txt /Fleia.txt /Fcomp.ocx:vb6", caminho:=Saida("035_part"))
+        ' A file missing in the origin is reported and the others are still copied; the file replaced is
+        ' kept aside as a hidden backup, deleted at the end.
+        Assert.Contains("ERRO: Erro na cópia do arquivo falta.txt", saidaTexto)
         Assert.Equal("conteudo", File.ReadAllText(Path.Combine(pasta, "dest", "leia.txt")))
+        Assert.Empty(Directory.GetFiles(Path.Combine(pasta, "dest"), "olduaufiles*.old"))
+        ' Only the .dll and .ocx files copied are then registered, with the flags their parameter gives.
+        Assert.Contains("Registrando componente comp.ocx", saidaTexto)
+        Assert.DoesNotContain("Registrando componente leia.txt", saidaTexto)
+        ' Without /PO= it stops before copying; the error then waits in a message box, so the run is ended here.
+        saidaTexto = Rodar(PastaComArquivos(), setup, "/COPIARQ /ID=0 /P=dest /Fleia.txt", ateEscrever:="(/PO=)!")
+        Assert.Contains("ERRO: Erro na atualização dos módulos ou componentes", saidaTexto)
+        Assert.Contains("Não foi encontrado o parâmetro com o caminho de Origem dos arquivos(/PO=)!", saidaTexto)
     End Sub
 
     <Fact>
     Public Sub REGCOMP_registra_o_componente_VB6_pelo_regsvr32()
-        Dim saidaTexto = Rodar(PastaComArquivos(), setup, "/REGCOMP /P=orig /Fcomp.ocx:vb6", caminho:=Saida("035_part"))
+        ' ureg unregisters the component before any is registered; one regsvr32 cannot find is reported and skipped.
+        Dim saidaTexto = Rodar(PastaComArquivos(), setup, "/REGCOMP /P=orig /Ffalta.ocx:vb6 /Fcomp.ocx:vb6:ureg", caminho:=Saida("035_part"))
+        Assert.Contains("regsvr32 stand-in: unregistered orig\comp.ocx", saidaTexto)
+        Assert.Contains("Erro no registro componente falta.ocx , erro 3", saidaTexto)
         Assert.Contains("regsvr32 stand-in: registered orig\comp.ocx", saidaTexto)
+        Assert.True(saidaTexto.IndexOf("unregistered orig\comp.ocx") < saidaTexto.IndexOf("Registrando componente falta.ocx"))
     End Sub
 
     <Fact>
@@ -38,14 +55,24 @@ Public Class UAUSetupTests
             Dim saidaTexto = Rodar(PastaComArquivos(), setup, "/REGCOMP /SVC /P=orig /Fcomp.ocx:vb6")
             ' Only the service's own registration reports each component; /SVC skips the local one.
             Assert.Contains("Registrando componente comp.ocx", saidaTexto)
+            ' With SETUP (a segment of its own) the service registers only once the setup named is installed.
+            saidaTexto = Rodar(PastaComArquivos(), setup, "/REGCOMP /SVC /P=orig /Fcomp.ocx:vb6 /NSetupUAU /V1.0 /SETUP")
+            Assert.Contains("Analisando se o setup UAU do computador é compatível...", saidaTexto)
+            Assert.DoesNotContain("Registrando componente comp.ocx", saidaTexto)
         End Using
     End Sub
 
     <Fact>
     Public Sub SETUPSP_pede_a_instalacao_ao_GerModulosSvc()
         Using New Servico("063_part", "GerModulosSvc.exe", 8734)
-            Dim saidaTexto = Rodar(PastaComArquivos(), setup, "/SETUPSP /PO=orig /P=dest /Asetup.exe /NSetupUAU /V1.0.0.0")
+            Dim saidaTexto = Rodar(PastaComArquivos(), setup, "/SETUPSP /PO=orig /P=dest /Asetup.exe /NSetupUAU /V1.0.0.0 /RF=4.8")
             Assert.Contains("Analisando se o setup UAU do computador é compatível...", saidaTexto)
+            ' The service reads the folders from its own folder, where they don't exist: it reports a missing
+            ' folder as one it cannot write to. It finds no .NET Framework release in the registry here, so the
+            ' one RF asks for is reported missing.
+            Assert.Contains("não tem permissão na pasta de origem: orig", saidaTexto)
+            Assert.Contains("não tem permissão na pasta de destino: dest", saidaTexto)
+            Assert.Contains("Não foi localizado o FrameWork na máquina local.", saidaTexto)
         End Using
     End Sub
 
