@@ -13,6 +13,8 @@ Public Class ServicosTests
         Using New Servico("063_part", "GerModulosSvc.exe", 8733)
             Dim cliente As New WcfAtualizarUauWebClient()
             cliente.CriarCanalComunicacaoGerModuloSVC()
+            ' Lists of sites of unequal lengths are refused before anything else: an empty answer.
+            Assert.Equal("", cliente.IniciarAtualizacao({"site", "outro"}, {"api"}, {"1.0.0.1"}, {"pool"}))
             ' The service takes the sites, then asks the Windows service manager (which Mono lacks) whether UauWebSVC exists.
             Dim resposta = cliente.IniciarAtualizacao({"site"}, {"api"}, {"1.0.0.1"}, {"pool"})
             Assert.StartsWith("Ocorreu erro ao atualizar o UAUWeb Services.", resposta)
