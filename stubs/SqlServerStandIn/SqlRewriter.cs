@@ -226,6 +226,7 @@ namespace SqlServerStandIn
             tokens = AfterWith(tokens, Output);
             tokens = OffsetFetch(tokens);
             MarkConcatenation(tokens, variable);
+            tokens = QuotedNumbers(tokens);
             var sb = new StringBuilder();
             SqlToken prev = null;
             foreach (var t in tokens)
@@ -1030,6 +1031,28 @@ namespace SqlServerStandIn
                     if (depth == 0 && t[j].IsSymbol("+")) t[j] = Sym("||");
                 }
             }
+        }
+
+        /// <summary>x = 'n' or x &lt;&gt; 'n' (n a whole number): SQL Server converts the text where x is a number, SQLite only where x is
+        /// a column of a number type (an aggregate, a derived table's MIN(column), has no type there), so x is compared with the text
+        /// and with the number, x [NOT] IN ('n', n); SET column = 'n' stays.</summary>
+        private static List<SqlToken> QuotedNumbers(List<SqlToken> t)
+        {
+            var r = new List<SqlToken>();
+            for (int i = 0; i < t.Count; i++)
+            {
+                int left = i - 1;
+                while (left > 1 && t[left - 1].IsSymbol(".")) left -= 2;
+                bool compared = (t[i].IsSymbol("=") || t[i].IsSymbol("<>") || t[i].IsSymbol("!=")) && i + 1 < t.Count && t[i + 1].Kind == TokenKind.String
+                    && System.Text.RegularExpressions.Regex.IsMatch(t[i + 1].Text, @"^-?(0|[1-9][0-9]{0,17})$")
+                    && (i + 2 == t.Count || t[i + 2].IsSymbol(")") || t[i + 2].IsSymbol(",") || (t[i + 2].Kind == TokenKind.Word && !t[i + 2].Is("COLLATE")))
+                    && !(left > 0 && t[left].Kind != TokenKind.Symbol && (t[left - 1].Is("SET") || t[left - 1].IsSymbol(",")));
+                if (!compared) { r.Add(t[i]); continue; }
+                if (!t[i].IsSymbol("=")) r.Add(new SqlToken(TokenKind.Word, "NOT"));
+                r.AddRange(new[] { new SqlToken(TokenKind.Word, "IN"), Sym("("), t[i + 1], Sym(","), new SqlToken(TokenKind.Number, t[i + 1].Text), Sym(")") });
+                i++;
+            }
+            return r;
         }
 
         private static bool IsClauseWord(SqlToken t)

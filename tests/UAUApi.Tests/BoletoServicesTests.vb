@@ -50,6 +50,25 @@ Public Class BoletoServicesTests
         Next
     End Sub
 
+    ''' <summary>
+    ''' A booklet by a sale's remittance: a PDF that holds the captions of the sale's slip in that remittance.
+    ''' </summary>
+    <Fact>
+    Public Sub CarneDaRemessaDaVendaSaiEmPdf()
+        api.Executar("INSERT INTO Empresas (Codigo_emp, Desc_emp, CGC_emp, TipoInsc_emp) VALUES (32500, 'Remessa 32500', '32500000000100', 1)")
+        api.Executar("INSERT INTO Pessoas (Cod_pes, Nome_pes, Tipo_pes, Cpf_pes) VALUES (32500, 'Lia', 0, '32500000001')")
+        api.Executar("INSERT INTO Bancos (Numero_banco, Nome_banco) VALUES (32500, 'Banco 32500')")
+        api.Executar("INSERT INTO Boleto (SeuNum_Bol, Banco_Bol, ClienteVen_Bol, Empresa_bol, NumArq_Bol, DataGera_bol, DataEmis_Bol, DataVenc_bol, ValDoc_Bol, ValCobrado_bol, ValDesconto_bol, ValDeducao_Bol, ValMoraMulta_Bol, " &
+                     "ValAcrescimo_Bol, CampoLivre_Bol, NossoNum_Bol, InstrucaoImp_Bol) VALUES (32500, 32500, 32500, 32500, 7, '2024-01-05', '2024-01-05', '2024-02-10', 100.5, 0, 0, 0, 0, 0, '1234567890123456789012345', '14/032500', '')")
+        api.Executar("INSERT INTO RecebAuto (SeuNum_Rea, Banco_Rea, Empresa_rea, ObraPrc_Rea, NumVendPrc_Rea) VALUES (32500, 32500, 32500, 'B3250', 32500)")
+
+        Dim texto = api.Postar("BoletoServices/GerarPDFCarne", "{""filtroVendaRemessa"": {""empresa"": 32500, ""numeroRemessa"": 7, ""obra"": ""B3250"", ""venda"": 32500}, " &
+                               """CarneTresBoletosPaginaNaVertical"": true, ""CarneDoisBoletosPaginaNaHorizontal"": false}")
+        Dim pdf = Text.Encoding.GetEncoding("iso-8859-1").GetString(Convert.FromBase64String(CStr(JArray.Parse(texto)(0)("carne"))))
+        Assert.StartsWith("%PDF", pdf)
+        Assert.Contains("(Parcela/Plano)", pdf)
+    End Sub
+
     ''' <summary>A slip's first e-mail send is dated in the send column, a later one in the resend column.</summary>
     <Fact>
     Public Sub EnvioDoBoletoDataPrimeiroOEnvioDepoisOReenvio()
