@@ -336,7 +336,6 @@ Partial Public Class GerPessoas
             pesSGQ.Query.AddConjunction(Conj.And)
             pesSGQ.Query.OpenParenthesis()
             pesSGQ.Where.Fornecedor_pes.Value = 1
-            pesSGQ.Query.AddWhereParemeter(Conj.Or, " CodPessoas_pes ", SqlDbType.Int, Operand.IsNotNull, "")
             pesSGQ.Query.CloseParenthesis()
 
             pesSGQ.Query.AddGroupBy("Cod_pes")
