@@ -367,6 +367,30 @@ Public Class PessoasTests
     End Sub
 
     ''' <summary>
+    ''' A stored person sent with another CPF is saved with it; with the setting that locks the change (WBloquearAlteracaoCpfCnpj
+    ''' SIM) a person with a sale is refused and keeps the stored one.
+    ''' </summary>
+    <Fact>
+    Public Sub CpfDaPessoaEAlteradoOuBloqueadoPelaMovimentacao()
+        api.Executar("INSERT INTO Usuarios (Login_usr, Nome_usr) VALUES ('U32700', 'Cadastro 32700')")
+        api.Executar("INSERT INTO Pessoas (Cod_pes, Nome_pes, Tipo_pes, Cpf_pes) VALUES (32700, 'Lia Prado', 0, '86288366757'), (32701, 'Rui Prado', 0, '32701001838')")
+        api.Executar("INSERT INTO Vendas (Empresa_ven, Obra_Ven, Num_Ven, Cliente_Ven) VALUES (32701, 'CPF1', 32701, 32701)")
+        Dim gravar = Function(codigo As Integer, nome As String) api.Cliente.PostAsync("api/v1/Pessoas/GravarPessoa", New StringContent("{""info_pes"":{""cod_pes"":" & codigo & ",""nome_pes"":""" & nome & """,""tipo_pes"":0,""cpf_pes"":""32700001702""," &
+            """usrcad_pes"":""U32700"",""usralt_pes"":""U32700"",""dataalt_pes"":""2024-02-01"",""status_pes"":1,""atinat_pes"":0,""cadastradoprefeituragyn_pes"":false,""habilitadoriscosacado_pes"":false}}", Text.Encoding.UTF8, "application/json")).Result.Content.ReadAsStringAsync().Result
+
+        Dim texto = gravar(32700, "Lia Prado")
+        Assert.True(JObject.Parse(texto).Value(Of Boolean)("Sucesso"), texto)
+        Assert.Equal("32700001702", api.Executar("SELECT Cpf_pes FROM Pessoas WHERE Cod_pes = 32700"))
+        api.Executar("INSERT INTO ConfigGerais (Item_cfg, Configuracao_cfg, Valor_cfg) VALUES ('ConfGeral', 'WBloquearAlteracaoCpfCnpj', 'Sim')")
+        Try
+            Assert.Contains("Alteração de CPF/CNPJ bloqueada para pessoa com movimentação financeira.", gravar(32701, "Rui Prado"))
+        Finally
+            api.Executar("DELETE FROM ConfigGerais WHERE Item_cfg = 'ConfGeral' AND Configuracao_cfg = 'WBloquearAlteracaoCpfCnpj'")
+        End Try
+        Assert.Equal("32701001838", api.Executar("SELECT Cpf_pes FROM Pessoas WHERE Cod_pes = 32701"))
+    End Sub
+
+    ''' <summary>
     ''' A person's portal access is refused with nothing to change, with an invalid e-mail, and for a person whose data is
     ''' locked under the LGPD; nothing is changed.
     ''' </summary>

@@ -46,7 +46,7 @@ Namespace Pessoas
             ' the document rules entirely, so atualizarCPF stays False and default addresses are
             ' created.
             If request.info_pes.cod_pes > 0 Then 'Esta verificação melhora a performance para cadastros de pessoas que não precisam alterar o documento.
-                Dim PessoasPorCpf = compConsulta.ConsultarPessoasPorCpfCnpjCodigo(request.info_pes.cpf_pes, request.info_pes.cod_pes)
+                Dim PessoasPorCpf = compConsulta.ConsultarPessoasPorChave(request.info_pes.cod_pes)
                 If PessoasPorCpf.RowCount > 0 Then
                     Dim cadastroAtual As _Pessoas
                     cadastroAtual = compConsulta.ConsultarPessoasPorChave(request.info_pes.cod_pes)
@@ -77,8 +77,8 @@ Namespace Pessoas
                     ' placeholder addresses below from being added.
                     atualizarCPF = True
                 Else
-                    ' The lookup matches both document and code. An update whose record no longer
-                    ' exists is rejected here, before anything is saved.
+                    ' The lookup is by code alone, so a changed document reaches the checks above. An
+                    ' update whose record no longer exists is rejected here, before anything is saved.
                     Return ResponseHandler.BadRequest("O registro atual não existe ou foi excluído. A operação solicitada pelo aplicativo requer um registro atual.", "")
                 End If
             End If
