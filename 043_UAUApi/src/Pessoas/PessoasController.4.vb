@@ -49,7 +49,7 @@ Namespace Pessoas
                 Dim PessoasPorCpf = compConsulta.ConsultarPessoasPorChave(request.info_pes.cod_pes)
                 If PessoasPorCpf.RowCount > 0 Then
                     Dim cadastroAtual As _Pessoas
-                    cadastroAtual = compConsulta.ConsultarPessoasPorChave(request.info_pes.cod_pes)
+                    cadastroAtual = PessoasPorCpf
 
                     ' This is an exact, case- and format-sensitive comparison. The same number
                     ' sent with different punctuation counts as a change and triggers the checks
