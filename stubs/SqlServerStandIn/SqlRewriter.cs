@@ -318,11 +318,7 @@ namespace SqlServerStandIn
                 var source = t.GetRange(from + 1, i - from - 1);
                 var pivoted = new HashSet<string>(new[] { t[value - 1].Text, t[inAt - 1].Text }, StringComparer.OrdinalIgnoreCase);
                 // A source that reads the statement's common table expressions is named with them before it.
-                int body = 0;
-                if (t[0].Is("WITH"))
-                    for (int depth = 0; body < t.Count && !(depth == 0 && t[body].Is("SELECT")); body++)
-                        depth += t[body].IsSymbol("(") ? 1 : t[body].IsSymbol(")") ? -1 : 0;
-                var all = columns(t.GetRange(0, body).Concat(Tokenize("SELECT * FROM")).Concat(source).ToList());
+                var all = columns(t.GetRange(0, WithBody(t)).Concat(Tokenize("SELECT * FROM")).Concat(source).ToList());
                 if (all.Count == 0) continue;
                 var others = all.Where(c => !pivoted.Contains(c)).ToList();
                 var q = Tokenize("( SELECT");
@@ -350,7 +346,17 @@ namespace SqlServerStandIn
         /// (WITH name AS (...), ... DELETE/UPDATE/INSERT/SELECT), which stay before it.</summary>
         private static List<SqlToken> AfterWith(List<SqlToken> t, Func<List<SqlToken>, List<SqlToken>> pass)
         {
-            if (t.Count == 0 || !t[0].Is("WITH")) return pass(t);
+            int at = WithBody(t);
+            if (at == 0) return pass(t);
+            if (at == t.Count) return t;
+            return t.GetRange(0, at).Concat(pass(t.GetRange(at, t.Count - at))).ToList();
+        }
+
+        /// <summary>Where the statement after a WITH's common table expressions starts (its first SELECT, INSERT, UPDATE or DELETE
+        /// outside them): 0 for a statement with no WITH, the token count when none follows.</summary>
+        private static int WithBody(List<SqlToken> t)
+        {
+            if (t.Count == 0 || !t[0].Is("WITH")) return 0;
             int depth = 0, at = 1;
             for (; at < t.Count; at++)
             {
@@ -358,8 +364,7 @@ namespace SqlServerStandIn
                 else if (t[at].IsSymbol(")")) depth--;
                 else if (depth == 0 && (t[at].Is("SELECT") || t[at].Is("INSERT") || t[at].Is("UPDATE") || t[at].Is("DELETE"))) break;
             }
-            if (at == t.Count) return t;
-            return t.GetRange(0, at).Concat(pass(t.GetRange(at, t.Count - at))).ToList();
+            return at;
         }
 
         internal static int Close(List<SqlToken> tokens, int open)
