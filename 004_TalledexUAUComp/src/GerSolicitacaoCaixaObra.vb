@@ -125,7 +125,7 @@ Public Class GerSolicitacaoCaixaObra
                 despesas.RemoveAll(Function(x) despesasNovas.Exists(Function(y) y.Num_Cx = x.Num_Cx))
                 despesas.ForEach(Sub(x)
                                      x.SetColumnNull("SolReembolso_Cx")
-                                     obj.AddNew(x)
+                                     obj.Alter(x)
                                  End Sub)
             End If
 

@@ -256,6 +256,31 @@ Public Class CaixaObraTests
         Assert.Equal("40", CStr(api.Executar("SELECT CAST(CAST(Preco_Cx AS INT) AS VARCHAR) FROM CaixaObra WHERE Empresa_Cx = 31830")))
     End Sub
 
+    ''' <summary>
+    ''' A reimbursement saved again with fewer expenses lets go of the one left out: tied to two debits, then to one of
+    ''' them, only that one stays tied to the request.
+    ''' </summary>
+    <Fact>
+    Public Sub ReembolsoRegravadoSoltaADespesaRetirada()
+        api.Executar("INSERT INTO Empresas (Codigo_emp, Desc_emp) SELECT 32761, 'Empresa 32761' WHERE NOT EXISTS (SELECT 1 FROM Empresas WHERE Codigo_emp = 32761)")
+        api.Executar("INSERT INTO Obras (Empresa_obr, Cod_obr, Descr_obr) VALUES (32761, 'CX60', 'Obra 60000')")
+        api.Executar("INSERT INTO Pessoas (Cod_pes, Nome_pes) VALUES (60000, 'Fornecedor 60000')")
+        api.Executar("INSERT INTO InsumosGeral (Cod_ins, Descr_ins) VALUES ('CX60000', 'Insumo 60000')")
+        For Each dia In {10, 11}
+            api.Postar("CaixaObra/GravarLancamentoCaixaObra", "{""CodigoPessoa"":60000,""CodigoEmpresa"":32761,""CodigoObra"":""CX60"",""CodigoInsumo"":""CX60000"",""Usuario"":""ROOT""," &
+                $"""Tipo"":""D"",""Quantidade"":1,""Preco"":500,""DataPagamento"":""2024-03-{dia}""}}")
+        Next
+        Dim despesa = Function(ordem As String) CInt(api.Executar($"SELECT {ordem}(Num_Cx) FROM CaixaObra WHERE Empresa_Cx = 32761"))
+        Dim solicitar = Sub(campos As String) api.Postar("CaixaObra/GravarSolicitacaoCaixaObra", "{""Empresa"":32761,""Obra"":""CX60"",""Pessoa"":60000,""CodigoInsumo"":""CX60000"",""UsuarioSolicitacao"":""ROOT""," &
+            """Valor"":300,""Vencimento"":""2024-05-10""," & campos & "}")
+
+        solicitar($"""Despesas"":[{despesa("MIN")},{despesa("MAX")}]")
+        Dim numero = CInt(api.Executar("SELECT Num_SolCx FROM SolicitacaoCaixaObra WHERE Empresa_SolCx = 32761"))
+        solicitar($"""NumeroSolicitacao"":{numero},""Despesas"":[{despesa("MIN")}]")
+
+        Assert.Equal($"1 {despesa("MIN")}", CStr(api.Executar($"SELECT CAST(COUNT(*) AS VARCHAR) + ' ' + CAST(MAX(Num_Cx) AS VARCHAR) FROM CaixaObra WHERE SolReembolso_Cx = {numero}")))
+    End Sub
+
     ''' <summary>The pending cash requests grouped for approval are none for a user without the right to approve them.</summary>
     <Fact>
     Public Sub SolicitacoesAgrupadasSoParaQuemPodeAprovar()
