@@ -678,7 +678,7 @@ Public Class GerLancamentoFiscalImp
                 If (validandoEmpresasInvestidas) Then
                     strFrase = "investida(s) "
                 End If
-                If (validandoEmpresasInvestidas = False) OrElse (validandoEmpresasInvestidas And codEmpresas <> 0) Then
+                If (validandoEmpresasInvestidas = False) OrElse (validandoEmpresasInvestidas And codEmpresas <> "0") Then
                     resultado.Sucesso = False
                     resultado.Mensagem = "*** Usuário não tem permissão na(s) empresa(s) " + strFrase + codEmpresas & ". ***"
                 End If

@@ -97,4 +97,30 @@ Public Class FiscalTests
         Assert.StartsWith("false Já foi feito o fechamento fiscal contábil 05/2024, ou algum mês posterior.", importar("2.1.28000", "150.25"))
         Assert.Equal(0, CInt(api.Executar("SELECT COUNT(*) FROM LancFiscal WHERE Empresa_lf = 28000")))
     End Sub
+
+    ''' <summary>
+    ''' Equity entries (type 4) naming investee companies the user works in none of are refused naming them, also when
+    ''' the list holds more than two (a type 0 pair adds the 0 of no investee), and nothing is written.
+    ''' </summary>
+    <Fact>
+    Public Sub LancamentosComInvestidasSemPermissaoSaoRecusados()
+        api.Permitir("CLIMPDADOS")
+        api.Executar("INSERT INTO Empresas (Codigo_emp, Desc_emp) VALUES (32759, 'Contabil 32759'), (32760, 'Investida 32760')")
+        api.Executar("INSERT INTO Empresas (Codigo_emp, Desc_emp) SELECT 32761, 'Empresa 32761' WHERE NOT EXISTS (SELECT 1 FROM Empresas WHERE Codigo_emp = 32761)")
+        api.Executar("INSERT INTO Obras (Empresa_obr, Cod_obr, Descr_obr) VALUES (32759, 'LF60', 'Sede')")
+        api.Executar("INSERT INTO ObrUsr (Emp_uo, Obr_uo, Usr_uo) VALUES (32759, 'LF60', '')")
+        api.Executar("INSERT INTO MascaraGeralEmpresa (Empresa_mge, Ano_mge, NumMsc_mge) VALUES (32759, 2024, 32759)")
+        api.Executar("INSERT INTO PlanoContas (NumMsc_plc, Ano_plc, Conta_plc, ResCnt_plc, Desc_plc) VALUES (32759, 2024, '1.1.60000', '0', 'Caixa'), (32759, 2024, '2.1.60000', '0', 'Participacoes')")
+        Dim par = Function(sequencia As Integer, tipo As Integer, investida As String) String.Concat(From acao In {("D", "1.1.60000"), ("C", "2.1.60000")} Select
+            $"<LancamentoFiscal><Empresa>32759</Empresa><Data>2024-05-15</Data><Valor>100</Valor><Conta>{acao.Item2}</Conta><Acao>{acao.Item1}</Acao><Historico>Eq 60000</Historico>" &
+            $"<Obra>LF60</Obra><NumSequencia>{sequencia}</NumSequencia><TipoLancamento>{tipo}</TipoLancamento><ContaContraPartida/><Doc/><NumCheque/><CategoriaMovimentacaoFinanceira/><IDLanc_LF/><OBS_LF/>{investida}</LancamentoFiscal>")
+        Dim xml = "<Lancamentos xmlns=""http://www.erp.example"">" & par(1, 0, "") & par(2, 4, "<EmpresaInvestida>32760</EmpresaInvestida>") &
+            par(3, 4, "<EmpresaInvestida>32761</EmpresaInvestida>") & "</Lancamentos>"
+
+        Dim log = api.Postar("Fiscal/ImportarLancamentosContabeis", Newtonsoft.Json.JsonConvert.SerializeObject(New With {.dadoslacamentos_xml = xml}))
+
+        Dim campos = XDocument.Parse(CStr(JToken.Parse(log))).Root.Elements().ToDictionary(Function(e) e.Name.LocalName, Function(e) e.Value)
+        Assert.Equal("false *** Usuário não tem permissão na(s) empresa(s) investida(s) 0,32760,32761. ***", campos("sucesso") & " " & campos("mensagem").Trim())
+        Assert.Equal(0, CInt(api.Executar("SELECT COUNT(*) FROM LancFiscal WHERE Empresa_lf = 32759")))
+    End Sub
 End Class
