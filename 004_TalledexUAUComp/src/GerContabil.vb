@@ -1046,7 +1046,7 @@ ORDER BY Empresas.Codigo_emp"
 
                 If tipoLancamento = 1 Or tipoLancamento = 2 Then
                     SQLPersonalizado = " SELECT NumMsc_bal, Ano_bal, Tipo_bal, Grupo_bal AS Conta, Desc_bal AS Descricao, TipoGrupo_bal, 0 as Saldo, SUM(Saldo12) AS SaldoSocietario," _
-                                    & "SUM(Saldo" & mesSaldoZerado & ") AS SaldoSocietarioAnterior, 0 AS SaldoAnterior, Tipo_plc, Ordem_bal" _
+                                    & "0 AS SaldoAnterior, SUM(Saldo" & mesSaldoZerado & ") AS SaldoSocietarioAnterior, Tipo_plc, Ordem_bal" _
                                     & IIf(gerarSped And gerarPorCentroCusto, ", Obra", "") _
                                     & " FROM"
 
@@ -1146,7 +1146,7 @@ ORDER BY Empresas.Codigo_emp"
                 If tipoLancamento = 1 Or tipoLancamento = 2 Then ' Personalizado 'SALDO
                     SQLPersonalizado = " SELECT PlanoContas.Conta_plc AS Conta, PlanoContas.desc_plc AS Descricao, " &
                         "0 AS Saldo,   Saldo12 AS SaldoSocietario, " &
-                        "Saldo" & mesSaldoZerado & " AS SaldoSocietarioAnterior,0 AS SaldoAnterior, -1 AS TipoGrupo_bal, PlanoContas.Tipo_plc" &
+                        "0 AS SaldoAnterior, Saldo" & mesSaldoZerado & " AS SaldoSocietarioAnterior, -1 AS TipoGrupo_bal, PlanoContas.Tipo_plc" &
                         IIf(gerarSped, IIf(gerarPorCentroCusto, ",Obra", "") & ",Funcao.ResCnt_plc", "") &
                         " FROM" & IIf(gerarSped, " fn_PlanoDeContasSocietarioAnual_SPED", " fn_PlanoDeContasSocietarioAnual") &
                         "(" & numeroMascara & ",'" & empresas & "', " & anoFiscal & ", " & strMes & ", '" & EmpresaObra & "') AS Funcao"

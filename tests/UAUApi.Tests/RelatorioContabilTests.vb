@@ -124,4 +124,20 @@ Public Class RelatorioContabilTests
 
         Assert.Equal({"1 Ativo -130", "1.1 Caixa -100"}, contas.Select(Function(c) $"{c("Conta")} {c("Descricao")} {CDec(c("Saldo"))}"))
     End Sub
+
+    ''' <summary>
+    ''' The balance sheet of fiscal and corporate entries together gives the corporate opening balance (an entry dated
+    ''' before the year) as the corporate previous balance, not as the fiscal one.
+    ''' </summary>
+    <Fact>
+    Public Sub BalancoFiscalESocietarioDaOSaldoAnteriorSocietario()
+        api.Executar("INSERT INTO Balanco (NumMsc_bal, Ano_bal, Tipo_bal, GrupoAtivoPassivo_bal, BalancoPersonalizado_bal) VALUES (32760, 2024, 1, '1', 0)")
+        api.Executar("INSERT INTO PlanoContas (NumMsc_plc, Conta_plc, Ano_plc, Desc_plc, ResCnt_plc, Tipo_plc) VALUES (32760, '1', 2024, 'Ativo', '-1', 0), (32760, '1.1', 2024, 'Caixa', '-1', 1)")
+        api.Executar("INSERT INTO LancSocietario (Empresa_ls, Num_ls, NumMsc_ls, Ano_ls, Data_ls, Conta_ls, Acao_ls, ValLanc_ls) VALUES (32760, 60000, 32760, 2024, '2023-12-20', '1.1', 'D', 40)")
+
+        Dim contas = Linhas(api.Postar("RelatorioContabil/ConsultarDadosBalancoPatrimonial", "{""ano_fiscal"":2024,""numero_mascara"":32760,""empresas"":""32760"",""tipo_fechamento"":0," &
+                                        """configura_manual"":false,""grupo"":""1"",""tipo_lancamento"":2,""mes"":12}"))
+
+        Assert.Equal({"1 0 -40", "1.1 0 -40"}, contas.Select(Function(c) $"{c("Conta")} {CDec(c("SaldoAnterior"))} {CDec(c("SaldoSocietarioAnterior"))}"))
+    End Sub
 End Class
