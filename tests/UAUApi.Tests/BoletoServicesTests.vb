@@ -125,6 +125,26 @@ Public Class BoletoServicesTests
         Assert.Equal(1, titulares(15051))
     End Sub
 
+    ''' <summary>
+    ''' The day's purge of slips (run by the slip routes once a day): where the company bills no installment already at
+    ''' the bank, a proposal installment given a new slip today (65001, confirmed by the login) loses its older slip (65002).
+    ''' </summary>
+    <Fact>
+    Public Sub ExpurgoExcluiOBoletoAntigoDaParcelaDaPropostaComBoletoNovo()
+        api.Executar("DELETE FROM ConfigGerais WHERE Configuracao_cfg = 'DataExcluiuBoletosExpirados'")
+        api.Executar("INSERT INTO ConfigEmpresas (CodEmp_cfg, Tipo_cfg, CodTipo_cfg, Configuracao_cfg, Valor_cfg) VALUES (32762, 0, 0, 'WnaoCobParcEmBanco', 'Sim')")
+        api.Executar("INSERT INTO PropostaVenda (NumProp_pven, Empresa_pven, Obra_pven) VALUES (65000, 32762, 'H6500')")
+        api.Executar("INSERT INTO PropostaParcela (NumProp_ppar, Tipo_pPar, NumParc_ppar, NumParcGer_ppar) VALUES (65000, 'P', 1, 1)")
+        For Each boleto In {(65001, Date.Today.ToString("yyyy-MM-dd")), (65002, "2020-01-02")}
+            api.Executar($"INSERT INTO Boleto (SeuNum_Bol, Banco_Bol, DataGera_Bol, OrigemBoleto_bol) VALUES ({boleto.Item1}, 32763, '{boleto.Item2}', 1)")
+            api.Executar($"INSERT INTO PropostaRecebAuto (NumProp_rea, TipoPpar_rea, NumParcPpar_rea, NumParcGerPpar_rea, SeuNum_rea, Banco_rea, Status_rea) VALUES (65000, 'P', 1, 1, {boleto.Item1}, 32763, 0)")
+        Next
+        api.Executar("INSERT INTO PropostaRecebAutoConfirmado (NumProp_rea, TipoPpar_rea, NumParcPpar_rea, NumParcGerPpar_rea, SeuNum_rea, Banco_rea, Status_rea, UsrCad_rea, OcorrenciaExclusao_rea) VALUES (65000, 'P', 1, 1, 65001, 32763, 0, '', 0)")
+
+        api.Postar("BoletoServices/ObterLinhaDigitavel", "{""codigode_barras"":""00193373700000001000500940144816060680935031""}")
+        Assert.Equal(0, CInt(api.Executar("SELECT COUNT(*) FROM PropostaRecebAuto WHERE SeuNum_rea = 65002 AND Banco_rea = 32763")))
+    End Sub
+
     ''' <summary>A bar code's digitable line: its fields in the line's order, each of the first three with its modulo 10 digit.</summary>
     <Fact>
     Public Sub LinhaDigitavelDoCodigoDeBarras()

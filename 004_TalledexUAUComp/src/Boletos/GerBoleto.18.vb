@@ -191,7 +191,7 @@ Namespace Boletos
                     sql.AppendLine("        RADifHoje.Banco_Rea As Banco,					                ")
                     sql.AppendLine("        RADifHoje.NumParcPpar_rea As NumeroParcela,					    ")
                     sql.AppendLine("        RADifHoje.TipoPpar_rea As TipoParcela,					        ")
-                    sql.AppendLine("        RADifHoje.NumParcGerPpar_rea As NumeroParcelGeral,			    ")
+                    sql.AppendLine("        RADifHoje.NumParcGerPpar_rea As NumeroParcelaGeral,			    ")
                     sql.AppendLine("        RADifHoje.Empresa_pven As Empresa,					            ")
                     sql.AppendLine("        RADifHoje.Obra_pven As Obra,					                ")
                     sql.AppendLine("        RADifHoje.NumProp_pven As NumeroPropostaOuVenda                 ")
