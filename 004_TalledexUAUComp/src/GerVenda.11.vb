@@ -510,8 +510,8 @@ Partial Public Class GerVenda
     ''' This is the proposal counterpart of AtualizarStatusRecebAuto, with the proposal number
     ''' in place of Empresa, Obra and sale. The list of causes differs from the sale routine.
     ''' VendaExcluida, CessaoDeDireito, CorrigirVendasQuitadas, AntecipacaoDeRecebiveis,
-    ''' BoletoExpirado, ExcluidoPelaGeracaoDeBoletoAPI and ExcluidoPelaAlteracaoDeValor are not
-    ''' listed here, so they fall to the installment-wide Case Else.
+    ''' ExcluidoPelaGeracaoDeBoletoAPI and ExcluidoPelaAlteracaoDeValor are not listed here, so
+    ''' they fall to the installment-wide Case Else.
     ''' </summary>
     Public Function AtualizarStatusPropostaRecebAuto(numeroProposta As Integer, NumParcela As Integer, NumParcelaGeral As Integer,
                                                      TipoParcela As String, banco As Integer, seuNumeroBoleto As String,
@@ -538,7 +538,8 @@ Partial Public Class GerVenda
                     strSQL.Append(UpdatePropostaRecebAutoConfirmadoRecebida(numeroProposta, NumParcela, NumParcelaGeral, TipoParcela, banco, seuNumeroBoleto, usuarioLogado, ocorrenciaExclusao))
                     strSQL.Append(UpdatePropostaRecebAutoConfirmadoExcluida(numeroProposta, NumParcela, NumParcelaGeral, TipoParcela, usuarioLogado, ocorrenciaExclusao))
 
-                Case Is = EnumeradoresBoleto.OcorrenciaExclusaoBoleto.BoletoExcluido
+                Case Is = EnumeradoresBoleto.OcorrenciaExclusaoBoleto.BoletoExcluido,
+                          EnumeradoresBoleto.OcorrenciaExclusaoBoleto.BoletoExpirado
                     ' Only the one slip is excluded, matched by installment plus bank and slip
                     ' number.
                     strSQL.Append(UpdatePropostaRecebAutoExcluida(numeroProposta, NumParcela, NumParcelaGeral, TipoParcela, banco, seuNumeroBoleto))

@@ -145,6 +145,26 @@ Public Class BoletoServicesTests
         Assert.Equal(0, CInt(api.Executar("SELECT COUNT(*) FROM PropostaRecebAuto WHERE SeuNum_rea = 65002 AND Banco_rea = 32763")))
     End Sub
 
+    ''' <summary>
+    ''' The day's purge of slips: a proposal slip due past the account's days of expiry (65011) is excluded, and the newer
+    ''' slip of the same installment (65012) stays.
+    ''' </summary>
+    <Fact>
+    Public Sub ExpurgoExcluiSoOBoletoExpiradoDaParcelaDaProposta()
+        api.Executar("DELETE FROM ConfigGerais WHERE Configuracao_cfg = 'DataExcluiuBoletosExpirados'")
+        api.Executar("INSERT INTO ConfigEmpresas (CodEmp_cfg, Tipo_cfg, CodTipo_cfg, Configuracao_cfg, Valor_cfg) VALUES (32762, 0, 0, 'WExcluiBoletoPropostaExpirado', '30')")
+        api.Executar("INSERT INTO CCorrente (Numero_banco, Conta_banco, Empresa_banco, DiasExpiracaoBoleto_banco) VALUES (32764, 'C6501', 32762, 30)")
+        api.Executar("INSERT INTO PropostaVenda (NumProp_pven, Empresa_pven, Obra_pven) VALUES (65010, 32762, 'H6501')")
+        api.Executar("INSERT INTO PropostaParcela (NumProp_ppar, Tipo_pPar, NumParc_ppar, NumParcGer_ppar) VALUES (65010, 'P', 1, 1)")
+        For Each boleto In {(65011, "2020-01-10"), (65012, "2099-01-10")}
+            api.Executar($"INSERT INTO Boleto (SeuNum_Bol, Banco_Bol, Empresa_bol, ContaBanco_bol, DataGera_Bol, DataVenc_bol, OrigemBoleto_bol) VALUES ({boleto.Item1}, 32764, 32762, 'C6501', '2020-01-02', '{boleto.Item2}', 1)")
+            api.Executar($"INSERT INTO PropostaRecebAuto (NumProp_rea, TipoPpar_rea, NumParcPpar_rea, NumParcGerPpar_rea, SeuNum_rea, Banco_rea, Status_rea) VALUES (65010, 'P', 1, 1, {boleto.Item1}, 32764, 0)")
+        Next
+
+        api.Postar("BoletoServices/ObterLinhaDigitavel", "{""codigode_barras"":""00193373700000001000500940144816060680935031""}")
+        Assert.Equal("65012", $"{api.Executar("SELECT GROUP_CONCAT(SeuNum_rea) FROM PropostaRecebAuto WHERE NumProp_rea = 65010 AND Status_rea = 0")}")
+    End Sub
+
     ''' <summary>A bar code's digitable line: its fields in the line's order, each of the first three with its modulo 10 digit.</summary>
     <Fact>
     Public Sub LinhaDigitavelDoCodigoDeBarras()
