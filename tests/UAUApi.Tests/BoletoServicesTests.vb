@@ -28,6 +28,23 @@ Public Class BoletoServicesTests
         Assert.Equal("""PARCELA 3  /12  DA VENDA 10     OBRA OB5  , VALOR 100,50, VENCE EM 10/02/2024""", texto)
     End Sub
 
+    ''' <summary>A grouped slip's message gives the rent month its two installments share once.</summary>
+    <Fact>
+    Public Sub MensagemDoBoletoAgrupadoDaACompetenciaUmaVez()
+        api.Executar("INSERT INTO Empresas (Codigo_emp, Desc_emp) VALUES (32762, 'Emp 32762')")
+        api.Executar("INSERT INTO Obras (Empresa_obr, Cod_obr, Descr_obr) VALUES (32762, 'H6502', 'Obra H6502')")
+        api.Executar("INSERT INTO Pessoas (Cod_pes, Nome_pes) VALUES (65020, 'Ivo')")
+        api.Executar("INSERT INTO Bancos (Numero_banco, Nome_banco) VALUES (32764, 'Banco 32764')")
+        api.Executar("INSERT INTO Parcelas (Tipo_par, Descricao_par) VALUES ('HC', 'Aluguel')")
+        api.Executar("INSERT INTO Boleto (SeuNum_Bol, Banco_Bol, ClienteVen_Bol, Empresa_bol) VALUES (65021, 32764, 65020, 32762)")
+        For Each parcela In {3, 4}
+            api.Executar($"INSERT INTO RecebAuto (SeuNum_Rea, Banco_Rea, NumParcPrc_Rea, TipoPrc_Rea, NumParcGerPrc_Rea, Empresa_rea, ObraPrc_Rea, NumVendPrc_Rea, ValorPar_Rea) VALUES (65021, 32764, {parcela}, 'HC', 1, 32762, 'H6502', 65020, 100)")
+            api.Executar($"INSERT INTO ContasReceber (NumParc_Prc, Tipo_Prc, NumParcGer_Prc, Empresa_prc, Obra_Prc, NumVend_prc, Data_Prc, TotParcGrupo_prc, DataIniPeriodoAluguel_prc) VALUES ({parcela}, 'HC', 1, 32762, 'H6502', 65020, '2024-03-10', 12, '2024-03-01')")
+        Next
+
+        Assert.Equal("""(03/2024)""", api.Postar("BoletoServices/ObterMensagemDoBoleto", "{""seu_numero"":65021,""cod_banco"":32764,""cod_empresa"":32762,""carteira"":""17"",""instrucao"":""[Competência]""}"))
+    End Sub
+
     ''' <summary>
     ''' A booklet of one slip, in both layouts (three slips a page upright, two a page across): a PDF that holds the
     ''' captions of the booklet's slip.

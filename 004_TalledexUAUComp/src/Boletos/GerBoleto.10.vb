@@ -240,7 +240,7 @@ Partial Public Class GerBoleto
                             .DescrCodigoTipoParcela = rs("Tipo_Prc").Value
                             .DescrCodigoCliente = rs("ClienteVen_Bol").Value
 
-                            If InStr(.Competencia, "-" & rs("DataIniPeriodoAluguel_prc").Value & "" & "-") = 0 Then
+                            If InStr(.Competencia, "(" & nomeDoMes & ")") = 0 Then
                                 .Competencia &= "(" & nomeDoMes & ")"
                             End If
 
