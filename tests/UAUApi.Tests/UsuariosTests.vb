@@ -123,6 +123,16 @@ Public Class UsuariosTests
         Assert.Equal("", obras(",""Obra"":""uf"",""UF"":""go"""))
     End Sub
 
+    ''' <summary>A state asked for alone keeps the user's works of that state only.</summary>
+    <Fact>
+    Public Sub ObrasDoUsuarioFiltradasSoPeloEstado()
+        api.Executar("INSERT INTO Empresas (Codigo_emp, Desc_emp) VALUES (32750, 'Empresa 32750')")
+        api.Executar("INSERT INTO Obras (Empresa_obr, Cod_obr, Descr_obr, Status_obr, Uf_obr) VALUES (32750, 'H4500', 'Goias', 0, 'GO'), (32750, 'H4501', 'Paulista', 0, 'SP')")
+        api.Executar("INSERT INTO ObrUsr (Usr_uo, Emp_uo, Obr_uo) VALUES ('U45000', 32750, 'H4500'), ('U45000', 32750, 'H4501')")
+
+        Assert.Equal({"H4500"}, JArray.Parse(api.Postar("Usuarios/SelecionarTodasEmpresasObrasPorUsuario", "{""usuario"":""U45000"",""UF"":""go""}")).Select(Function(o) CStr(o("Cod_obr"))))
+    End Sub
+
     ''' <summary>RetornarEmpresasUsuario lists the companies the user is tied to in ObrUsr, each once, by name.</summary>
     <Fact>
     Public Sub EmpresasDoUsuario()

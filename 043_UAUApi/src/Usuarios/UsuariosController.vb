@@ -536,7 +536,7 @@ Namespace Usuarios
                 End If
 
                 For Each empresaObra As EmpresaObraDTO In listaPrevia
-                    If (empresaObra.Codigo_emp.ToString.ToLower.Contains(requestEmpresaLower) Or empresaObra.Desc_emp.ToLower.Contains(requestEmpresaLower)) And (empresaObra.Cod_obr.ToLower.Contains(requestObraLower) Or (empresaObra.Descr_obr.ToLower.Contains(requestObraLower) And (LCase(empresaObra.Uf_obr) = requestUFLower Or requestUFLower = ""))) Then
+                    If (empresaObra.Codigo_emp.ToString.ToLower.Contains(requestEmpresaLower) Or empresaObra.Desc_emp.ToLower.Contains(requestEmpresaLower)) And (empresaObra.Cod_obr.ToLower.Contains(requestObraLower) Or empresaObra.Descr_obr.ToLower.Contains(requestObraLower)) And (LCase(empresaObra.Uf_obr) = requestUFLower Or requestUFLower = "") Then
                         listaReal.Add(empresaObra)
                     End If
                 Next
