@@ -2571,11 +2571,11 @@ Public Class GerUsuarios
                 .Query.Distinct = True
                 .Query.AddResultColumn(UsrProg.ColumnNames.Prog_up)
                 ' The left join to Programas, filtered on Cod_prg being NULL, keeps only UsrProg
-                ' rows of the login whose program code has no Programas row. Distinct lists each
-                ' code once.
+                ' rows of the user copied from whose program code has no Programas row. Distinct
+                ' lists each code once.
                 .Joins.Add("Programas", DAL.JoinParameter.enumJoinType.Left)
                 .Joins("Programas").Prog_up.JoinColumn = Programas.ColumnNames.Cod_prg
-                .Where.User_up.Value = login
+                .Where.User_up.Value = loginUsrOrig
                 Dim objPrg As New Programas
                 objPrg.Where.Cod_prg.Value = Global.System.DBNull.Value
                 .Query.AddWhereParemeter(objPrg.Where.Cod_prg)

@@ -342,20 +342,20 @@ Public Class UsuariosTests
     End Sub
 
     ''' <summary>
-    ''' Copying another user's rights is refused, naming the programs, while the user holds rights in programs no longer
-    ''' registered; the user's rights stay as they were.
+    ''' Copying another user's rights is refused, naming the programs, while the user copied from holds rights in programs
+    ''' no longer registered; the user's own rights stay as they were.
     ''' </summary>
     <Fact>
     Public Sub CopiaDePermissoesRecusadaComProgramaNaoCadastrado()
         api.Executar("INSERT INTO Usuarios (Login_usr, Nome_usr, Status_usr) VALUES ('U31910', 'Destino 31910', 0), ('U31911', 'Origem 31911', 0)")
-        api.Executar("INSERT INTO UsrProg (User_up, Prog_up, Atrib_up) VALUES ('U31910', 'PRG31910', 2)")
+        api.Executar("INSERT INTO UsrProg (User_up, Prog_up, Atrib_up) VALUES ('U31910', 'PRG31910', 2), ('U31911', 'PRG31911', 2)")
         Dim corpo = JsonConvert.SerializeObject(New With {.usr = New With {.LoginUsrOrigem = "U31911", .CopiaPermissaoUsuario = True,
             .UsrInfo = New With {.Login_usr = "U31910", .Nome_usr = "Destino 31910", .Status_usr = 0, .Anexos_usr = 0, .CodPes_usr = 0, .RepresentaGrupo_usr = 0,
                 .DataCad_usr = "2024-01-01", .DataAlt_usr = "2024-01-01", .DataloginUau_usr = "2024-01-01"}}})
 
         Dim resposta = JObject.Parse(api.Postar("Usuarios/CopiarPerfilDeOutroUsuario", corpo))
         Assert.False(resposta.Value(Of Boolean)("Sucesso"))
-        Assert.Contains("vinculado aos seguintes programas de permissão não cadastrados: PRG31910", resposta.Value(Of String)("Mensagem"))
+        Assert.Contains("vinculado aos seguintes programas de permissão não cadastrados: PRG31911", resposta.Value(Of String)("Mensagem"))
         Assert.Equal("PRG31910", CStr(api.Executar("SELECT Prog_up FROM UsrProg WHERE User_up = 'U31910'")))
     End Sub
 End Class
