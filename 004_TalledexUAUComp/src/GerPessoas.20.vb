@@ -51,6 +51,7 @@ Partial Public Class GerPessoas
                             oPesFisInfo.CodNacao_pf = codNac
 
                         Else
+                            oResultado.Sucesso = False
                             oResultado.AddMensagem("O código e descrição do município informada para pessoa física não está cadastrada no UAU ou o código e descrição são inconsistentes. Ex: Código: 1 Descrição: 'Goiânia'")
                             Return oResultado
                         End If

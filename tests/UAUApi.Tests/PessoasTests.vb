@@ -356,6 +356,19 @@ Public Class PessoasTests
         Assert.Equal("32213182 0", CStr(api.Executar("SELECT Fone_tel + ' ' + CAST(Principal_tel AS VARCHAR) FROM PesTel WHERE Pes_tel IN (31820, 31821)")))
     End Sub
 
+    ''' <summary>A natural person born in a city the system does not hold in the given state is refused, and nobody is saved.</summary>
+    <Fact>
+    Public Sub NaturalidadeNaoCadastradaERecusada()
+        api.Executar("INSERT INTO Usuarios (Login_usr, Nome_usr) VALUES ('U45003', 'Cadastro 45003')")
+        api.Executar("INSERT INTO Pessoas (Cod_pes, Nome_pes) VALUES (45003, 'Base 45003')")
+        Dim texto = api.Postar("Pessoas/GravarPessoa", "{""info_pes"":{""cod_pes"":0,""nome_pes"":""Iara 45003"",""tipo_pes"":0,""cpf_pes"":""45003450001"",""status_pes"":1," &
+            """dtcad_pes"":""2024-01-10"",""usrcad_pes"":""U45003"",""atinat_pes"":0,""cadastradoprefeituragyn_pes"":false,""habilitadoriscosacado_pes"":false}," &
+            """info_pesfis"":{""cod_pf"":0,""sexo_pf"":1,""estciv_pf"":0,""naturalid_pf"":""Vila 45003"",""ufnasc_pf"":""GO""}}")
+
+        Assert.False(JObject.Parse(texto).Value(Of Boolean)("Sucesso"), texto)
+        Assert.Equal(0, CInt(api.Executar("SELECT COUNT(*) FROM Pessoas WHERE Nome_pes = 'Iara 45003'")))
+    End Sub
+
     ''' <summary>A person sent to be changed under a code no person has is refused as not existing, and nobody is saved.</summary>
     <Fact>
     Public Sub PessoaAlteradaComCodigoInexistenteERecusada()
