@@ -100,6 +100,28 @@ Public Class EstruturaTests
     End Sub
 
     ''' <summary>
+    ''' Asked for all the company's contracts, each contract item's tree keeps its own children: two contracts whose item 1
+    ''' both hold sequences 1 and 1.1 each get their own 1.1 under their 1.
+    ''' </summary>
+    <Fact>
+    Public Sub EstruturasDeDoisContratosComAMesmaSequenciaNaoSeMisturam()
+        For Each comando In {
+            "INSERT INTO Empresas (Codigo_emp, Desc_emp) VALUES (32753, 'Empresa 32753')",
+            "INSERT INTO Obras (Empresa_obr, Cod_obr, Descr_obr) VALUES (32753, 'C5000', 'Obra 50000')",
+            "INSERT INTO Contratos (Empresa_cont, Cod_cont, Obra_cont, Objeto_cont) VALUES (32753, 50001, 'C5000', 'Reforma'), (32753, 50002, 'C5000', 'Pintura')",
+            "INSERT INTO ItensContrato (Empresa_itens, Contrato_itens, Item_itens, Descr_itens) VALUES (32753, 50001, 1, 'Alvenaria'), (32753, 50002, 1, 'Massa')",
+            "INSERT INTO ItensDeEstrutura (Codigo_cger, Desc_cger, AtInat_cger) VALUES ('B50000', 'Bloco', 0), ('P50000', 'Pavimento', 0)",
+            "INSERT INTO EstruturaContrato (Empresa_est, Contrato_est, Item_est, Serv_est, Sequencia_est, Tipo_est, CodItem_est) VALUES " &
+                "(32753, 50001, 1, 'S1', '1', 0, 'B50000'), (32753, 50001, 1, 'S1', '1.1', 1, 'P50000'), (32753, 50002, 1, 'S2', '1', 0, 'B50000'), (32753, 50002, 1, 'S2', '1.1', 1, 'P50000')"}
+            api.Executar(comando)
+        Next
+
+        Dim contratos = JArray.Parse(api.Postar("Estrutura/RetornarEstruturasContratos", "{""Empresa"":32753,""Contrato"":0,""ItemContrato"":0}"))
+        Assert.Equal({"50001: 1(1.1)", "50002: 1(1.1)"}, contratos.Select(Function(c) $"{c("CodigoContrato")}: " & String.Join(",", c("Itens").Select(Function(i) $"{i("SequenciaEstrutura")}(" &
+            String.Join(",", i("Itens").Select(Function(f) CStr(f("SequenciaEstrutura")))) & ")"))).OrderBy(Function(c) c))
+    End Sub
+
+    ''' <summary>
     ''' A structure's item is refused under a break (type 1), under a sequence that is not there, on a sequence already taken
     ''' and when the item is inactive, each with its reason, and only the header and the first item stay; a structure named with a quote is refused.
     ''' </summary>

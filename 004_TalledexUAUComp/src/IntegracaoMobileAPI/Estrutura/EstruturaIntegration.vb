@@ -188,10 +188,10 @@ Public Class EstruturaIntegration
                 If nivelAtual > 1 Then
                     Parallel.ForEach(listaAuxiliar, Sub(x)
                                                         ' The parent must also belong to the same
-                                                        ' ItemContrato, since the list holds the trees of
-                                                        ' several contract items and their sequences can
-                                                        ' overlap.
-                                                        Dim indicePai As Integer = itemEstrutura.FindIndex(Function(i) i.Nivel = (nivelAtual - 1) AndAlso i.ItemContrato = x.ItemContrato AndAlso i.SequenciaEstrutura.Equals(x.ChavePai))
+                                                        ' contract and ItemContrato, since the list holds the
+                                                        ' trees of several contracts and contract items and
+                                                        ' their sequences can overlap.
+                                                        Dim indicePai As Integer = itemEstrutura.FindIndex(Function(i) i.Nivel = (nivelAtual - 1) AndAlso i.CodigoContrato = x.CodigoContrato AndAlso i.ItemContrato = x.ItemContrato AndAlso i.SequenciaEstrutura.Equals(x.ChavePai))
                                                         SyncLock itemEstrutura(indicePai).Itens
                                                             itemEstrutura(indicePai).Itens.Add(x)
                                                         End SyncLock
