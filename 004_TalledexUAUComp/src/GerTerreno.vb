@@ -1848,7 +1848,7 @@ Imports Talledex.UAU.DAL
                     Return resultadoExec
                 End If
 
-                If String.IsNullOrEmpty(terrenoInfo.UnidArea_Terr) Then
+                If String.IsNullOrEmpty(terrenoInfo.UnidLote_Terr) Then
                     resultadoExec.AddMensagem("O campo 'unidade' do 'Tam. mínimo de lote' do desmembramento deve ser informado. Verifique!")
                     resultadoExec.Sucesso = False
                     Return resultadoExec

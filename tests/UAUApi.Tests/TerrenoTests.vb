@@ -36,7 +36,7 @@ Public Class TerrenoTests
             """descdetalhada_terreno"":""Perto do rio"",""area_total"":" & area & ",""area_app"":1500,""qtde_lote"":40,""valormedio_lote"":50000,""cod_responsavel"":19000,""coordenadas"":[[""-16.1"",""-49.1""],[""-16.2"",""-49.2""]]" & extra & "}")
 
         Assert.Equal("""T19000""", terreno("T19000", 10000, ""))
-        Assert.Equal("""T19001""", terreno("T19001", 4000, ",""codigo_origem"":""T19000"",""unidarea_total"":""m2"""))
+        Assert.Equal("""T19001""", terreno("T19001", 4000, ",""codigo_origem"":""T19000"",""unidarea_total"":""m2"",""unidtammin_lote"":""m2"""))
         Assert.Equal("8500 2000000", CStr(api.Executar("SELECT CAST(CAST(AreaSaldo_Terr AS INT) AS VARCHAR(10)) + ' ' + CAST(CAST(ValorVGV_Terr AS INT) AS VARCHAR(10)) FROM Terreno WHERE Codigo_Terr = 'T19000'")))
         Dim linhas = Function(rota As String, corpo As String, tabela As String, campos As String()) String.Join("|", JArray.Parse(api.Postar("Terreno/" & rota, corpo))(0)(tabela).Skip(1).
             Select(Function(l) String.Join(" ", campos.Select(Function(c) CStr(l(c))))))
@@ -46,6 +46,17 @@ Public Class TerrenoTests
         Assert.Equal("T19001 2500", linhas("ConsultarDesmembramentosPorCodigoTerrenoOrigem", "{""codigoterreno_orig"":""T19000""}", "Terreno", {"Codigo_Terr", "AreaSaldo_Terr"}))
         Assert.Equal("T19000|T19001", linhas("ConsultarTerrenoPorCodigoAgenciador", "{""codigo_agenciador"":19000}", "Terreno", {"Codigo_Terr"}))
         Assert.Equal("true false", api.Postar("Terreno/ExisteTerrenoComEsteCodigo", "{""codigo_terreno"":""T19001""}") & " " & api.Postar("Terreno/ExisteTerrenoComEsteCodigo", "{""codigo_terreno"":""T19009""}"))
+    End Sub
+
+    ''' <summary>A subdivision whose lot size has no unit is not saved, though its total area has one.</summary>
+    <Fact>
+    Public Sub DesmembramentoSemUnidadeDoLoteNaoEGravado()
+        api.Permitir("VBTERRENO")
+        api.Executar("INSERT INTO Terreno (Codigo_Terr, Descricao_Terr, Area_Terr, AreaSaldo_Terr) VALUES ('T50000', 'Gleba 50000', 10000, 10000)")
+        api.Postar("Terreno/GravarTerreno", "{""login_usuario"":"""",""cod_terreno"":""T50001"",""desc_terreno"":""Lote 50001"",""descdetalhada_terreno"":""Perto do rio""," &
+            """area_total"":4000,""unidarea_total"":""m2"",""codigo_origem"":""T50000"",""coordenadas"":[]}")
+
+        Assert.Equal(0, CInt(api.Executar("SELECT COUNT(*) FROM Terreno WHERE Codigo_Terr = 'T50001'")))
     End Sub
 
     ''' <summary>
