@@ -31,10 +31,7 @@ Namespace Proposta
                 ' The value goes through Integer.Parse, so a column holding non-integer text
                 ' throws FormatException and no list is returned for any row.
                 If Not IsDBNull(propComissaoParc.DefaultView.Fields("FormaLiberacao_pcp").Value) Then objComissaoParcApi.FormaLiberacao = Integer.Parse(propComissaoParc.DefaultView.Fields("FormaLiberacao_pcp").Value)
-                ' This also sets NumeroParcela, after NumParcel_pcp. When both columns are
-                ' non-null, NumParcelaProposta_pcp wins, so keep this order if the assignments are
-                ' moved.
-                If Not IsDBNull(propComissaoParc.DefaultView.Fields("NumParcelaProposta_pcp").Value) Then objComissaoParcApi.NumeroParcela = propComissaoParc.DefaultView.Fields("NumParcelaProposta_pcp").Value
+                If Not IsDBNull(propComissaoParc.DefaultView.Fields("NumParcelaProposta_pcp").Value) Then objComissaoParcApi.NumeroParcelaProposta = propComissaoParc.DefaultView.Fields("NumParcelaProposta_pcp").Value
                 If Not IsDBNull(propComissaoParc.DefaultView.Fields("TipoPar_pcp").Value) Then objComissaoParcApi.TipoParcela = propComissaoParc.DefaultView.Fields("TipoPar_pcp").Value
                 If Not IsDBNull(propComissaoParc.DefaultView.Fields("CodigoStatusEscritura_pcp").Value) Then objComissaoParcApi.CodigoStatusescritura = propComissaoParc.DefaultView.Fields("CodigoStatusEscritura_pcp").Value
                 listaComissaoParc.Add(objComissaoParcApi)
