@@ -1128,9 +1128,9 @@ Imports Talledex.UAU.Repositorio
     Public Function ValidarDadosCompInsGeralPesada(ByVal codComposicao As String,
                                         ByVal codInsumo As String,
                                         ByVal tipoItem As Byte,
-                                        ByVal coefProd As Double,
-                                        ByVal coefImProd As Double,
-                                        ByVal dMT As Double) As ResultadoExecucao
+                                        ByRef coefProd As Double,
+                                        ByRef coefImProd As Double,
+                                        ByRef dMT As Double) As ResultadoExecucao
 
         Dim resul As New ResultadoExecucao
         Dim msgErro As String = ""

@@ -40,19 +40,33 @@ Public Class ComposicoesTests
     ''' <summary>An input put into a heavy-work composition keeps its productive and unproductive coefficients and DMT; altering it changes them.</summary>
     <Fact>
     Public Sub InsumoNaComposicaoPesadaInseridoEAlterado()
-        api.Executar("INSERT INTO Composicoes (Cod_comp, Descr_comp, Unid_comp, Status_comp) VALUES ('C11052', 'Escavacao 11052', 'M3', 0)")
+        api.Executar("INSERT INTO Composicoes (Cod_comp, Descr_comp, Unid_comp, Status_comp, CivilPes_comp) VALUES ('C11052', 'Escavacao 11052', 'M3', 0, 1)")
         api.Executar("INSERT INTO InsumosGeral (Cod_ins, Descr_ins, Tipo_ins, Encargo_ins) VALUES ('I11052', 'Caminhao 11052', 5, 0)")
         api.Executar("INSERT INTO UnidInsumoGeral (CodIns_UnIns, CodUn_UnIns, Padrao_UnIns) VALUES ('I11052', 'H', 1)")
-        Dim pesada = Function(coefProd As Integer) "{""codComposicao"":""C11052"",""codInsumo"":""I11052"",""tipoItem"":0,""coeficiente"":1,""preco"":250," &
+        Dim pesada = Function(coefProd As String) "{""codComposicao"":""C11052"",""codInsumo"":""I11052"",""tipoItem"":0,""coeficiente"":1,""preco"":250," &
             """coefProd"":" & coefProd & ",""coefImProd"":0.2,""dMT"":5}"
         Dim valores = Function() String.Join(" ", From coluna In {"CoefProd_cins", "CoefImProd_cins", "DMT_cins"}
                                                    Select Convert.ToString(api.Executar($"SELECT CAST({coluna} AS FLOAT) FROM CompInsGeral WHERE Comp_cins = 'C11052' AND Ins_cins = 'I11052'"), Globalization.CultureInfo.InvariantCulture))
 
-        api.Postar("Composicoes/InserirInsumoComposicoesGeralPesada", pesada(1))
-        Assert.Equal("1 0.2 5", valores())
+        api.Postar("Composicoes/InserirInsumoComposicoesGeralPesada", pesada("0.5"))
+        Assert.Equal("0.5 0.2 5", valores())
 
-        api.Postar("Composicoes/AlterarInsumoComposicoesGeralPesada", pesada(3))
-        Assert.Equal("3 0.2 5", valores())
+        api.Postar("Composicoes/AlterarInsumoComposicoesGeralPesada", pesada("0.7"))
+        Assert.Equal("0.7 0.2 5", valores())
+    End Sub
+
+    ''' <summary>
+    ''' An input put through the heavy-work route into a civil composition is stored without the heavy-work productive and
+    ''' unproductive coefficients and DMT sent (the validation clears them for anything but a heavy composition's input).
+    ''' </summary>
+    <Fact>
+    Public Sub InsumoPelaRotaPesadaNaComposicaoCivilFicaSemCoeficientesPesados()
+        api.Executar("INSERT INTO Composicoes (Cod_comp, Descr_comp, Unid_comp, Status_comp, CivilPes_comp) VALUES ('C50040', 'Muro 50040', 'M2', 0, 0)")
+        api.Executar("INSERT INTO InsumosGeral (Cod_ins, Descr_ins, Tipo_ins, Encargo_ins) VALUES ('I50040', 'Caminhao 50040', 5, 0)")
+
+        api.Postar("Composicoes/InserirInsumoComposicoesGeralPesada", "{""codComposicao"":""C50040"",""codInsumo"":""I50040"",""tipoItem"":0,""coeficiente"":1,""preco"":250,""coefProd"":0.5,""coefImProd"":0.2,""dMT"":5}")
+        Assert.Equal(0, CInt(api.Executar("SELECT COUNT(*) FROM CompInsGeral WHERE Comp_cins = 'C50040' AND (CoefProd_cins <> 0 OR CoefImProd_cins <> 0 OR DMT_cins <> 0)")))
+        Assert.Equal(1, CInt(api.Executar("SELECT COUNT(*) FROM CompInsGeral WHERE Comp_cins = 'C50040'")))
     End Sub
 
     ''' <summary>
