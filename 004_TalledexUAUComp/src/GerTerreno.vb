@@ -1466,6 +1466,7 @@ Imports Talledex.UAU.DAL
 
             If propostaInfo.ValorMetro_Of <= 0 Then
                 resultado.AddMensagem("Informe o valor do metro quadrado maior que zero.")
+                resultado.Sucesso = False
             End If
 
             If propostaInfo.ValorProposta_Of <= 0 Then

@@ -161,4 +161,16 @@ Public Class TerrenoTests
             api.Executar("DELETE FROM EstagioGeralTerreno WHERE Codigo_EstGTerr = 'E31990'")
         End Try
     End Sub
+
+    ''' <summary>A plot's proposal with no value per square metre is not saved, as one with no description or total value.</summary>
+    <Fact>
+    Public Sub PropostaSemValorDoMetroQuadradoNaoEGravada()
+        api.Permitir("VBTERRENO")
+        api.Executar("INSERT INTO Pessoas (Cod_pes, Nome_pes) VALUES (50050, 'Ofertante 50050')")
+        api.Executar("INSERT INTO Terreno (Codigo_Terr, Descricao_Terr) VALUES ('T50050', 'Gleba 50050')")
+
+        Assert.Equal("0", api.Postar("Terreno/GravarPropostaDoTerreno", "{""info_proposta"":{""codterr_of"":""T50050"",""num_of"":0,""codofertante_of"":50050," &
+            """valormetro_of"":0,""proposta_of"":""Sem metro"",""aprovado_of"":0,""tipoproposta_of"":0,""valorproposta_of"":240000},""usuario_logado"":""""}"))
+        Assert.Equal(0, CInt(api.Executar("SELECT COUNT(*) FROM OfertaTerreno WHERE CodTerr_Of = 'T50050'")))
+    End Sub
 End Class
