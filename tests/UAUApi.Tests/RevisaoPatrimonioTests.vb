@@ -73,4 +73,18 @@ Public Class RevisaoPatrimonioTests
         Assert.Equal({"22300", "22301"}, revisoes(2, "Revisao%").Select(Function(r) r.Split(" "c)(0)))
         Assert.Equal({"22301", "22302"}, revisoes(4, "22300").Select(Function(r) r.Split(" "c)(0)))
     End Sub
+
+    ''' <summary>An asset revision's items asked by item (type 1) come narrowed to that item's input.</summary>
+    <Fact>
+    Public Sub ItensDaRevisaoDoAtivoPorItem()
+        api.Executar("INSERT INTO InsumosGeral (Cod_ins, Descr_ins) VALUES ('70001', 'Filtro'), ('70002', 'Oleo')")
+        api.Executar("INSERT INTO Unidade (Cod_Un, Descricao_Un) VALUES ('U7000', 'Peca')")
+        api.Executar("INSERT INTO SubGrupoPatrimonio (Codigo_SubGrPat, Descricao_SubGrPat) VALUES (70000, 'Motores')")
+        api.Executar("INSERT INTO ItensRevisaoPatrimonio (NumPat_ItensRevPat, CodRevGer_ItensRevPat, NumSeq_ItensRevPat, CodIns_ItensRevPat, Quantidade_ItensRevPat, CodUn_ItensRevPat, CodSubGrPat_ItensRevPat) " &
+                     "VALUES (70000, 70000, 1, '70001', 1, 'U7000', 70000), (70000, 70000, 2, '70002', 1, 'U7000', 70000)")
+
+        Dim linhas = JArray.Parse(api.Postar("RevisaoPatrimonio/ConsultarItensRevisaoPatrimonio",
+            "{""tipo_consulta"":1,""numero_patrimonio"":70000,""codigo_revisao"":70000,""codigo_item"":70002}"))(0).First.First.Skip(1)
+        Assert.Equal({"70002"}, linhas.Select(Function(l) CStr(l("CodIns_ItensRevPat"))))
+    End Sub
 End Class

@@ -89,7 +89,7 @@ Public Class RevisaoPatrimonioController
 
         Try
 
-            Return Utilitarios.RetornaDataSetJson(rev.ConsultarItensRevisaoPatrimonio(0, request.numero_patrimonio, request.codigo_revisao, request.codigo_item).GetDataSet())
+            Return Utilitarios.RetornaDataSetJson(rev.ConsultarItensRevisaoPatrimonio(request.tipo_consulta, request.numero_patrimonio, request.codigo_revisao, request.codigo_item).GetDataSet())
         Catch ex As Exception
             Return ResponseHandler.ServerError(ex)
         End Try
