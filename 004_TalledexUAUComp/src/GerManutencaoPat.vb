@@ -177,9 +177,9 @@ Partial Public Class GerManutencaoPat
                     ' Reached through TearOff so the upper bound becomes a second condition on
                     ' DataCad_Mnt, alongside the lower bound.
                     With repManutencao.Where.TearOff.DataCad_Mnt
-                        .Operator = WhereParameter.Operand.LessOrEqual
+                        .Operator = WhereParameter.Operand.LessThan
                         ' Adding a day makes the whole end date match even when times are
-                        ' stored. For PeriodoAte 10/05, rows up to 11/05 00:00 match.
+                        ' stored. For PeriodoAte 10/05, rows before 11/05 00:00 match.
                         .Value = PeriodoAte.AddDays(1)
                     End With
                 End If

@@ -126,4 +126,15 @@ Public Class ManutencaoPatrimonioTests
         Assert.Contains("serviço(s) vinculado(s)", recusa.Value(Of String)("Mensagem"))
         Assert.True(validar(2, "J2212").Value(Of Boolean)("Sucesso"))
     End Sub
+
+    ''' <summary>The maintenances listed up to a day are those registered on that day or before it, not those of the day after.</summary>
+    <Fact>
+    Public Sub ManutencoesAteUmDiaSemAsDoDiaSeguinte()
+        api.Executar("INSERT INTO Manutencao (NumPat_Mnt, Num_Mnt, Empresa_Mnt, Obra_Mnt, Status_Mnt, Tipo_mnt, DataCad_Mnt) VALUES " &
+                     "(70000, 1, 32765, 'M7000', 1, 0, '2024-05-31'), (70000, 2, 32765, 'M7000', 1, 0, '2024-06-01')")
+
+        Dim linhas = JArray.Parse(api.Postar("ManutencaoPatrimonio/ObterRelacaoETotaisManutencaoPatrimonio",
+            "{""periodo_de"":""2024-05-01"",""periodo_ate"":""2024-05-31"",""status"":"""",""tipo_manutencao"":"""",""codigo_empresa"":32765,""codigo_obra"":""M7000""}"))(0).First.First.Skip(1)
+        Assert.Equal({"1"}, linhas.Select(Function(l) CStr(l("Num_Mnt"))))
+    End Sub
 End Class
