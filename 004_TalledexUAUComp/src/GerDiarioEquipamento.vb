@@ -30,10 +30,10 @@ Public Class GerDiarioEquipamento
                     .Where.DataSaida_DiaEqu.Operator = DAL.WhereParameter.Operand.Ge
                     .Where.DataSaida_DiaEqu.Value = periodoDe
                     With .Where.TearOff.DataSaida_DiaEqu
-                        .Operator = DAL.WhereParameter.Operand.Le
+                        .Operator = DAL.WhereParameter.Operand.LessThan
                         ' The upper bound is moved one day forward so entries later on the last
-                        ' day still count. For example, periodoAte on the 10th gives a bound of
-                        ' the 11th at 00:00.
+                        ' day still count. For example, periodoAte on the 10th keeps entries
+                        ' before the 11th at 00:00.
                         .Value = periodoAte.AddDays(1)
                     End With
                 End If
