@@ -112,9 +112,9 @@ Partial Public Class GerAnexo
             strNovoDado = strNovoDado.Replace("`", "'")
             'Enquanto existir o strNovoDado
             While Len(strNovoDado) <> 0
-                If strNovoDado(1) = "{" Then
+                If strNovoDado(0) = "{" Then
                     'Remove o caracter
-                    strNovoDado = strNovoDado.Remove(1, 1)
+                    strNovoDado = strNovoDado.Remove(0, 1)
                     'Obtém a posição que esta o }
                     intPos = InStr(1, strNovoDado, "}")
                     'Depois de obter a posição, remove o simbolo }, subtrai 1 pois a posição caixa alta esta um a frente.

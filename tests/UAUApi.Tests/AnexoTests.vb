@@ -111,6 +111,17 @@ Public Class AnexoTests
         Assert.Equal(4, anexos())
     End Sub
 
+    ''' <summary>A key with a date column in braces ({Data_dob}) matches the date written day first: the comment bit is set on that day's diary only.</summary>
+    <Fact>
+    Public Sub VinculoDeChaveComDataMarcadoNoRegistroDoDia()
+        api.Executar("INSERT INTO AnexoChaveVinculo (Constante_acv, Tabela_acv, CampoAnexo_acv, CampoEmpresa_acv, Chave_acv) VALUES ('DIARIO70000', 'DiarioObra', 'Anexos_dob', '', 'Obra_dob-{Data_dob}')")
+        api.Executar("INSERT INTO DiarioObra (Num_dob, Empresa_dob, Obra_dob, Data_dob, Anexos_dob) VALUES (70000, 32765, 'D7000', '2024-05-02', 0), (70001, 32765, 'D7000', '2024-05-03', 0)")
+        api.Executar("INSERT INTO Comentario (NumDoc_Com, User_Com, DataHora_Com, Tipo_Com, UsrLogin_Com, CodGrupo_Com, Comentario_Com, Excluido_Com) VALUES ('DIARIO70000 D7000-02/05/2024', 'ANA', '2024-05-02', 0, '', '', 'Ver', 0)")
+
+        api.Postar("Anexo/AtualizarVinculos", "{""tipo_anexo"":1,""chave"":""DIARIO70000 D7000-02/05/2024"",""separarchave_empresa"":false,""pode_executar"":true}")
+        Assert.Equal(1, CInt(api.Executar("SELECT SUM(Anexos_dob * (Num_dob - 69999)) FROM DiarioObra WHERE Obra_dob = 'D7000'")))
+    End Sub
+
     ''' <summary>
     ''' The comments of a key that aren't deleted, narrowed to a company and a kind when given: listed with their text, and
     ''' counted.
