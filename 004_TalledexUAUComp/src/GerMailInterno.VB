@@ -111,7 +111,7 @@ Public Class GerMailInterno
 
 				.Stread_mail = 1
 
-				Do While strMsg.IndexOf("|") > 0
+				Do While strMsg.IndexOf("|") >= 0
 					strMsg = strMsg.Replace("|", " ")
 				Loop
 

@@ -24,4 +24,12 @@ Public Class CorreioEletronicoTests
 
         Assert.Equal("U18001 Aviso 18000", api.Executar("SELECT To_mail + ' ' + Ass_mail FROM Mail WHERE From_mail = 'U18000'"))
     End Sub
+
+    ''' <summary>A bar at the very start of an internal mail's text is made a space too.</summary>
+    <Fact>
+    Public Sub MailInternoComBarraNoInicioViraEspaco()
+        api.Postar("CorreioEletronico/EnviarMailInterno", "{""msg"":""|Laje pronta"",""destino"":""U70001"",""login"":""U70000"",""assunto"":""Aviso 70000""}")
+
+        Assert.Equal(" Laje pronta", api.Executar("SELECT CAST(Msg_mail AS NVARCHAR(100)) FROM Mail WHERE From_mail = 'U70000'"))
+    End Sub
 End Class
