@@ -193,7 +193,7 @@ Public Class GerMarcaModelo
             If repCom.RowCount > 0 Then
                 Global.Talledex.UAU.DAL.UAUADODBUtil.PreencherComRecordset(ds, repCom.DefaultView, "Comentario")
                 ' Same rule as for pendencies, applied to NumDoc_Com.
-                Dim Comentarios = ds.Tables(1).Select(String.Format("NumDoc_Com = '{0}'", numeroDocumento))
+                Dim Comentarios = ds.Tables("Comentario").Select(String.Format("NumDoc_Com = '{0}'", numeroDocumento))
                 For Each Comentario In Comentarios
                     codEmp = Comentario("Empresa_Com")
                     If listEmpresa.Where(Function(codEmpresa) codEmpresa = codEmp).Count = 0 Then

@@ -61,4 +61,15 @@ Public Class MarcaModeloTests
         Assert.Equal({"M31203"}, codigos(0))
         Assert.Equal({"M31203", "M31203.1"}, codigos(2).OrderBy(Function(c) c))
     End Sub
+
+    ''' <summary>A brand with a comment of its own and no pending item is deleted.</summary>
+    <Fact>
+    Public Sub MarcaComComentarioESemPendenciaExcluida()
+        api.Executar("INSERT INTO MarcaModelo (Codigo_marc, Desc_marc) VALUES ('M70000', 'Randon 70000')")
+        api.Executar("INSERT INTO Comentario (NumDoc_Com, User_Com, DataHora_Com, Tipo_Com, UsrLogin_Com, CodGrupo_Com, Empresa_Com, Comentario_Com, Excluido_Com) VALUES ('CodGer 22-M70000', 'ANA', '2024-05-02', 0, '', '', 32765, 'Ver', 0)")
+
+        api.Postar("MarcaModelo/ExcluirMarca", "{""codigo_marca"":""M70000""}")
+
+        Assert.Equal(0, CInt(api.Executar("SELECT COUNT(*) FROM MarcaModelo WHERE Codigo_marc = 'M70000'")))
+    End Sub
 End Class
