@@ -294,4 +294,14 @@ Public Class ProspectTests
         Assert.Equal("1", api.Postar("Prospect/GerenciarExclusaoAcompanhamento", "{""num_prosp"":31930,""num_grlc"":31930,""num_pgr"":1,""num_rlc"":1,""num_acomp"":1,""usr_cod"":""ana""}"))
         Assert.Equal(1, CInt(api.Executar("SELECT COUNT(*) FROM ProspectAcomp WHERE NumProsp_ppa = 31930")))
     End Sub
+
+    ''' <summary>Deleting a prospect's relationship group (group 55001, the prospect's group number 2) deletes the group row and its relationships.</summary>
+    <Fact>
+    Public Sub GrupoDeRelacionamentoDoProspectExcluido()
+        api.Executar("INSERT INTO ProspectGrupoRelacionamento (NumProsp_pgr, NumGrlc_pgr, Num_pgr, DataCad_pgr) VALUES (55000, 55001, 2, '2024-01-01')")
+        api.Executar("INSERT INTO ProspectAgrupRelacionamento (NumProsp_par, NumGrlc_par, NumPgr_par, NumRlc_par, DataCad_par) VALUES (55000, 55001, 2, 1, '2024-01-01')")
+
+        api.Postar("Prospect/GerenciarExclusaoGrupoRelacionamentoDoProspect", "{""num_prosp"":55000,""numgrupo_relac"":55001,""numgruporelac_prosp"":2,""num_relac"":0,""num_acomp"":0}")
+        Assert.Equal(0, CInt(api.Executar("SELECT (SELECT COUNT(*) FROM ProspectGrupoRelacionamento WHERE NumProsp_pgr = 55000) + (SELECT COUNT(*) FROM ProspectAgrupRelacionamento WHERE NumProsp_par = 55000)")))
+    End Sub
 End Class

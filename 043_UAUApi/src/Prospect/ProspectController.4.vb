@@ -77,7 +77,7 @@ Partial Public Class ProspectController
     Function GerenciarExclusaoGrupoRelacionamentoDoProspect(request As GerenciarExclusaoGrupoRelacionamentoDoProspectRequest) As IHttpActionResult
         Try
             Using GerProspect As New GerProspect
-                GerProspect.GerenciarExclusaoGrupoRelacionamento(request.num_prosp, request.numgruporelac_prosp, request.numgruporelac_prosp, request.num_relac, request.num_acomp)
+                GerProspect.GerenciarExclusaoGrupoRelacionamento(request.num_prosp, request.numgrupo_relac, request.numgruporelac_prosp, request.num_relac, request.num_acomp)
             End Using
         Catch ex As Exception
             Return ResponseHandler.ServerError(ex, "")
