@@ -304,4 +304,16 @@ Public Class ProspectTests
         api.Postar("Prospect/GerenciarExclusaoGrupoRelacionamentoDoProspect", "{""num_prosp"":55000,""numgrupo_relac"":55001,""numgruporelac_prosp"":2,""num_relac"":0,""num_acomp"":0}")
         Assert.Equal(0, CInt(api.Executar("SELECT (SELECT COUNT(*) FROM ProspectGrupoRelacionamento WHERE NumProsp_pgr = 55000) + (SELECT COUNT(*) FROM ProspectAgrupRelacionamento WHERE NumProsp_par = 55000)")))
     End Sub
+
+    ''' <summary>Deleting one relationship of a prospect's group deletes it with its follow-up; the group and its other relationship stay.</summary>
+    <Fact>
+    Public Sub RelacionamentoDoGrupoDoProspectExcluido()
+        api.Executar("INSERT INTO ProspectGrupoRelacionamento (NumProsp_pgr, NumGrlc_pgr, Num_pgr, DataCad_pgr) VALUES (55010, 55011, 2, '2024-01-01')")
+        api.Executar("INSERT INTO ProspectAgrupRelacionamento (NumProsp_par, NumGrlc_par, NumPgr_par, NumRlc_par, DataCad_par) VALUES (55010, 55011, 2, 1, '2024-01-01'), (55010, 55011, 2, 3, '2024-01-01')")
+        api.Executar("INSERT INTO ProspectAcomp (NumProsp_ppa, NumGrlc_ppa, NumPgr_ppa, NumRlc_ppa, Num_ppa, Obs_ppa, DataCad_ppa, DataAcomp_ppa) VALUES (55010, 55011, 2, 1, 1, 'Ligou', '2024-01-10', '2024-01-10')")
+
+        api.Postar("Prospect/GerenciarExclusaoAgrupRelacionamentoDoProspect", "{""num_prosp"":55010,""numgrupo_relac"":55011,""numgruporelac_prosp"":2,""num_relac"":1,""num_acomp"":0}")
+        Assert.Equal("1 3 0", CStr(api.Executar("SELECT CAST((SELECT COUNT(*) FROM ProspectGrupoRelacionamento WHERE NumProsp_pgr = 55010) AS VARCHAR) + ' ' + " &
+            "CAST((SELECT SUM(NumRlc_par) FROM ProspectAgrupRelacionamento WHERE NumProsp_par = 55010) AS VARCHAR) + ' ' + CAST((SELECT COUNT(*) FROM ProspectAcomp WHERE NumProsp_ppa = 55010) AS VARCHAR)")))
+    End Sub
 End Class

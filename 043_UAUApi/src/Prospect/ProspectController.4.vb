@@ -129,7 +129,7 @@ Partial Public Class ProspectController
     Function GerenciarExclusaoAgrupRelacionamentoDoProspect(request As GerenciarExclusaoAgrupRelacionamentoDoProspectRequest) As IHttpActionResult
         Try
             Using GerProspect As New GerProspect
-                GerProspect.GerenciarExclusaoRelacionamento(request.num_prosp, request.numgruporelac_prosp, request.numgruporelac_prosp, request.num_relac, request.num_acomp)
+                GerProspect.GerenciarExclusaoRelacionamento(request.num_prosp, request.numgrupo_relac, request.numgruporelac_prosp, request.num_relac, request.num_acomp)
             End Using
         Catch ex As Exception
             Return ResponseHandler.ServerError(ex, "")
