@@ -580,7 +580,7 @@ Partial Public Class GerProspect
             pspAgrupRelacionamento.Query.AddResultColumn("DataCad_par")
             pspAgrupRelacionamento.Query.AddResultColumn("UsrCad_par")
             pspAgrupRelacionamento.Query.AddResultColumn("Descr_rlc")
-            pspAgrupRelacionamento.Query.AddResultColumn("CASE [DataFim_par] WHEN null THEN 1 ELSE 0 END", "Ordenar")
+            pspAgrupRelacionamento.Query.AddResultColumn("CASE WHEN [DataFim_par] IS NULL THEN 1 ELSE 0 END", "Ordenar")
 
             pspAgrupRelacionamento.Joins.Add("Relacionamento", JoinParameter.enumJoinType.InnerJoin)
             ' An inner join means a relationship with no Relacionamento row is not listed.

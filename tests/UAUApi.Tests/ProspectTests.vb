@@ -316,4 +316,15 @@ Public Class ProspectTests
         Assert.Equal("1 3 0", CStr(api.Executar("SELECT CAST((SELECT COUNT(*) FROM ProspectGrupoRelacionamento WHERE NumProsp_pgr = 55010) AS VARCHAR) + ' ' + " &
             "CAST((SELECT SUM(NumRlc_par) FROM ProspectAgrupRelacionamento WHERE NumProsp_par = 55010) AS VARCHAR) + ' ' + CAST((SELECT COUNT(*) FROM ProspectAcomp WHERE NumProsp_ppa = 55010) AS VARCHAR)")))
     End Sub
+
+    ''' <summary>A prospect group's relationships are listed closed first, by end date, and the open one (no end date) last.</summary>
+    <Fact>
+    Public Sub RelacionamentosDoGrupoComOsAbertosPorUltimo()
+        api.Executar("INSERT INTO Relacionamento (Num_rlc, Descr_rlc) VALUES (55021, 'Visita'), (55022, 'Proposta'), (55023, 'Retorno')")
+        api.Executar("INSERT INTO ProspectAgrupRelacionamento (NumProsp_par, NumGrlc_par, NumPgr_par, NumRlc_par, DataCad_par, DataFim_par) VALUES " &
+            "(55020, 55020, 1, 55021, '2024-01-01', NULL), (55020, 55020, 1, 55022, '2024-01-01', '2024-03-01'), (55020, 55020, 1, 55023, '2024-01-01', '2024-02-01')")
+
+        Dim linhas = JArray.Parse(api.Postar("Prospect/ConsultarAgrupamentoPorProspGrupoRelacionamento", "{""num_prosp"":55020,""num_grlc"":55020,""num_pgr"":1}"))(0).First.First.Skip(1)
+        Assert.Equal({55023, 55022, 55021}, linhas.Select(Function(l) CInt(l("NumRlc_par"))))
+    End Sub
 End Class
