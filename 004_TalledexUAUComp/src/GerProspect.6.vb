@@ -396,7 +396,7 @@ Partial Public Class GerProspect
                     tipoDocExcluido = "Identidade"
 
                 Case PessoasDocInfo.TipoDocumento.CNH
-                    If Not pessoaRep.ExcluirDocumentoPesFis(codPessoa, PesFisInfo.TipoDocumento.Identidade) Then
+                    If Not pessoaRep.ExcluirDocumentoPesFis(codPessoa, PesFisInfo.TipoDocumento.CNH) Then
                         Exit Sub
                     End If
                     tipoDocExcluido = "CNH"

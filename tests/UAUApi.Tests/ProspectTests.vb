@@ -327,4 +327,16 @@ Public Class ProspectTests
         Dim linhas = JArray.Parse(api.Postar("Prospect/ConsultarAgrupamentoPorProspGrupoRelacionamento", "{""num_prosp"":55020,""num_grlc"":55020,""num_pgr"":1}"))(0).First.First.Skip(1)
         Assert.Equal({55023, 55022, 55021}, linhas.Select(Function(l) CInt(l("NumRlc_par"))))
     End Sub
+
+    ''' <summary>Deleting a prospect's driver's licence (type 4) with the person's documents kept in step deletes the linked person's licence and keeps its identity card (type 1).</summary>
+    <Fact>
+    Public Sub CnhDoProspectExcluidaDaPessoaVinculada()
+        api.Executar("INSERT INTO Pessoas (Cod_pes, Nome_pes, Tipo_pes) VALUES (55030, 'Bia Prado', 0)")
+        api.Executar("INSERT INTO Prospect (Num_ppt, Nome_ppt, Tipo_ppt, DataCad_ppt, UsrCad_ppt, CodPes_ppt) VALUES (55030, 'Bia Prado', 0, '2024-05-02', 'ANA', 55030)")
+        api.Executar("INSERT INTO ProspectDoc (NumPpt_ppd, Tipo_ppd, Registro_ppd) VALUES (55030, 4, 'CNH-55030')")
+        api.Executar("INSERT INTO PessoasDoc (CodPes_Doc, Tipo_Doc, Registro_Doc) VALUES (55030, 1, 'RG-55030'), (55030, 4, 'CNH-55030')")
+
+        api.Postar("Prospect/ExcluirDocumentoProspectPorChave", "{""cod_prospect"": 55030, ""tipo_doc"": 4, ""atualizar_pessoas"": true, ""usuario_logado"": ""ana""}")
+        Assert.Equal("RG-55030", CStr(api.Executar("SELECT MAX(Registro_Doc) FROM PessoasDoc WHERE CodPes_Doc = 55030 HAVING COUNT(*) = 1")))
+    End Sub
 End Class
