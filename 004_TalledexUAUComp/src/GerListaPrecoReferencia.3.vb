@@ -138,7 +138,7 @@ Partial Public Class GerListaPrecoReferencia
                 .Query.AddResultColumn(Repositorio._CategoriasDeInsumo.ColumnNames.Codigo_cger)
                 .Query.AddResultColumn(Repositorio._CategoriasDeInsumo.ColumnNames.Desc_cger)
                 .Query.AddResultColumn(Repositorio._InsumosGeral.ColumnNames.Descr_ins)
-                .Query.AddResultColumn(Repositorio._InsumosGeral.ColumnNames.Especi_ins)
+                .Query.AddResultColumn(Repositorio._InsumosGeral.ColumnNames.Especi_ins, Repositorio._InsumosGeral.ColumnNames.Especi_ins, .InsumosGeral)
                 .Query.AddResultColumn(Repositorio._PrecoMeta.ColumnNames.PrecoMeta_PrecoMeta)
                 .Query.AddResultColumn(Repositorio._PrecoMeta.ColumnNames.DescUf_PrecoMeta)
 
@@ -318,7 +318,7 @@ Partial Public Class GerListaPrecoReferencia
                 .Query.AddResultColumn(Repositorio._CategoriasDeInsumo.ColumnNames.Desc_cger)
                 .Query.AddResultColumn(Repositorio._InsumosGeral.ColumnNames.Descr_ins)
                 .Query.AddResultColumn(Repositorio._ItensListaPrecoReferencia.ColumnNames.Unidade_ilpr)
-                .Query.AddResultColumn(Repositorio._InsumosGeral.ColumnNames.Especi_ins)
+                .Query.AddResultColumn(Repositorio._InsumosGeral.ColumnNames.Especi_ins, Repositorio._InsumosGeral.ColumnNames.Especi_ins, .InsumosGeral)
                 .Query.AddResultColumn(Repositorio._ItensListaPrecoReferencia.ColumnNames.Qtde_ilpr)
                 .Query.AddResultColumn(Repositorio._ItensListaPrecoReferFornFinal.ColumnNames.PrecoFinal_ilprff)
 

@@ -310,10 +310,10 @@ Namespace UAU.DAL
                     columns.Add(AggregateText(agg))
                 End If
             Next
-            ' Expressions alone (a joined description, a computed value) come after the table's own columns; a query that
-            ' names its columns (a column, a "*" of its own, DISTINCT, an aggregate or a grouping) gets only those; another
-            ' table's "*" (Patrimonio.* beside the fill-ups) is an expression alone.
-            Dim ownColumns As Boolean = _distinct OrElse _groupBy.Count > 0 OrElse columns.Count > _resultColumns.Count OrElse _resultColumns.Count > _expressions OrElse
+            ' Expressions alone (a joined description, a computed value) come after the table's own columns, grouped or not
+            ' (a grouping then names every column of the table); a query that names its columns (a column, a "*" of its own,
+            ' DISTINCT or an aggregate) gets only those; another table's "*" (Patrimonio.* beside the fill-ups) is an expression alone.
+            Dim ownColumns As Boolean = _distinct OrElse columns.Count > _resultColumns.Count OrElse _resultColumns.Count > _expressions OrElse
                 _resultColumns.Exists(Function(c) RegularExpressions.Regex.IsMatch(c.Value, "(^|,)\s*(\[?" & RegularExpressions.Regex.Escape(_entity.QuerySource) & "\]?\.)?\*\s*(,|$)", RegularExpressions.RegexOptions.IgnoreCase) OrElse
                     RegularExpressions.Regex.IsMatch(c.Value, "^\s*DISTINCT\b|\b(SUM|COUNT|MAX|MIN|AVG)\s*\(", RegularExpressions.RegexOptions.IgnoreCase))
             If columns.Count = 0 OrElse Not ownColumns Then
