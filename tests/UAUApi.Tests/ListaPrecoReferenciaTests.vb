@@ -37,11 +37,11 @@ Public Class ListaPrecoReferenciaTests
         Assert.DoesNotContain("I25011", mensagem)
     End Sub
 
-    ''' <summary>A list asked for by its number comes back with its own columns beside the labels the grouped query computes.</summary>
+    ''' <summary>A list asked for by its number alone comes back whatever its status (here approved), with its own columns beside the labels the grouped query computes.</summary>
     <Fact>
     Public Sub ListaConsultadaPeloNumeroVemComSuasColunas()
         Dim lista = api.Executar("INSERT INTO ListaPrecoReferencia (Descricao_lpr, Status_lpr, Tipo_lpr, DataVal_lpr, DataAlt_lpr, UrsAlt_lpr) " &
-            "VALUES ('Consulta 8120', 0, 0, '2026-12-31', '2026-01-01', 'U8120'); SELECT NumLista_lpr FROM ListaPrecoReferencia WHERE Descricao_lpr = 'Consulta 8120'")
+            "VALUES ('Consulta 8120', 2, 0, '2026-12-31', '2026-01-01', 'U8120'); SELECT NumLista_lpr FROM ListaPrecoReferencia WHERE Descricao_lpr = 'Consulta 8120'")
 
         Dim listas = JArray.Parse(api.Postar("ListaPrecoReferencia/ConsultarListaPrecoReferencia", $"{{""NumeroLista"":{lista}}}"))
 

@@ -516,7 +516,7 @@ Namespace ListaPrecoReferencia
                 If IsNothing(request.FornecedorCodigo) Then request.FornecedorCodigo = 0
                 If IsNothing(request.FornecedorCNPJ) Then request.FornecedorCNPJ = ""
                 If IsNothing(request.DataValidade) Then request.DataValidade = Date.MinValue
-                If IsNothing(request.Status) Then request.Status = 0
+                If IsNothing(request.Status) Then request.Status = -1
                 Return Ok(ConsultaListaPrecoReferencia(request))
 
             Catch ex As Exception
