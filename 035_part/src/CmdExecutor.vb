@@ -71,8 +71,7 @@ Public MustInherit Class CmdExecutor
     End Function
 
     ''' <summary>
-    ''' Here the prefix match is case-sensitive. Only the first character of each match is dropped,
-    ''' whatever the prefix length. Returns Nothing when nothing matches.
+    ''' Here the prefix match is case-sensitive. Returns Nothing when nothing matches.
     ''' </summary>
     Protected Function BuscaListaParametro(ByVal VetParams() As String, ByVal PArametro As String, ByVal blnRemoverParametro As Boolean) As String()
         Try
@@ -80,9 +79,9 @@ Public MustInherit Class CmdExecutor
             For Each Item As String In VetParams
                 If Item.StartsWith(PArametro) Then
                     If blnRemoverParametro Then
-                        Item.Remove(0, PArametro.Length)
+                        Item = Item.Remove(0, PArametro.Length)
                     End If
-                    lista.Add(Item.Substring(1).Trim)
+                    lista.Add(Item.Trim)
                 End If
             Next
             If lista.Count = 0 Then

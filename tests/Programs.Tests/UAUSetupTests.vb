@@ -69,10 +69,10 @@ Public Class UAUSetupTests
             Assert.Contains("Analisando se o setup UAU do computador é compatível...", saidaTexto)
             ' The service reads the folders from its own folder, where they don't exist: it reports a missing
             ' folder as one it cannot write to. It finds no .NET Framework release in the registry here, so the
-            ' one RF asks for is reported missing.
+            ' one RF asks for is reported missing, by the version RF gives.
             Assert.Contains("não tem permissão na pasta de origem: orig", saidaTexto)
             Assert.Contains("não tem permissão na pasta de destino: dest", saidaTexto)
-            Assert.Contains("Não foi localizado o FrameWork na máquina local.", saidaTexto)
+            Assert.Contains("Não foi localizado o FrameWork na máquina local. Esperado = Framework.NET versão 4.8" & Environment.NewLine, saidaTexto)
         End Using
     End Sub
 
