@@ -276,6 +276,7 @@ Public Class AtualizarUauWeb
             'Adicionar cada site na coleção para iniciar o processo de atualização
             '*********************************************************************************************
             For i As Integer = 0 To dirFisico.Count - 1
+                sites = New PortalUAU_WS
                 sites.DirFisico = dirFisico(i)
                 sites.DirVirtual = dirVirtual(i)
                 sites.VersaoWS = versaoWs(i)

@@ -23,6 +23,17 @@ Public Class ServicosTests
     End Sub
 
     <Fact>
+    Public Sub GerModulosSvc_AtualizarUauWeb_guarda_cada_site_recebido()
+        ' The service stops at the Windows service manager before it walks the sites: its list is read here.
+        Dim tipo = Reflection.Assembly.LoadFrom(Path.Combine(Saida("063_part"), "GerModulosSvc.exe")).GetType("AtualizarUauWeb", True)
+        Dim atualizador = Activator.CreateInstance(tipo)
+        Dim privado = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
+        tipo.GetMethod("PreencherColecaoSites", privado).Invoke(atualizador, {New String() {"d1", "d2"}, New String() {"api1", "api2"}, New String() {"1.0.0.1", "1.0.0.2"}, New String() {"pool1", "pool2"}})
+        Dim sites = CType(tipo.GetField("colecao", privado).GetValue(atualizador).ObterArrayPortalUauWs(), Object())
+        Assert.Equal({"api1", "api2"}, sites.Select(Function(s) CStr(s.DirVirtual)))
+    End Sub
+
+    <Fact>
     Public Sub GerModulosSvc_AtualizarInfoUau_tenta_a_atualizacao()
         Using New Servico("063_part", "GerModulosSvc.exe", 8732)
             Dim canal As New DuplexChannelFactory(Of IAtualizarInfoUau)(New GerModulosCallBack(), New NetTcpBinding(SecurityMode.None),
