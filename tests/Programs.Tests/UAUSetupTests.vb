@@ -80,6 +80,8 @@ Public Class UAUSetupTests
     Public Sub REGCOMPSETUPSP_registra_so_com_o_setup_instalado()
         Using New Servico("063_part", "GerModulosSvc.exe", 8734)
             Dim saidaTexto = Rodar(PastaComArquivos(), setup, "/REGCOMPSETUPSP /P=orig /Fcomp.ocx:vb6 /Asetup.exe /NSetupUAU /V1.0")
+            ' The setup is asked of the service first (its SETUPSP job).
+            Assert.Contains("Analisando se o setup UAU do computador é compatível...", saidaTexto)
             Assert.Contains("Não foi possível registrar os componente. É necessário a instalação do SETUP UAU setup.exe", saidaTexto)
         End Using
     End Sub
