@@ -154,4 +154,17 @@ Public Class JanelasTests
         Assert.Contains("APRESENTAÇÃO DE USO POR LINHAS DE COMANDO", saidaTexto)
         Assert.False(Directory.Exists(Path.Combine(programa, "logCompiler")))
     End Sub
+
+    <Fact>
+    Public Sub VelraVio_linhas_removidas_do_modulo_voltam_ao_seu_lugar()
+        ' A module's project file after a build that left out its second line (B), marked removed at number 2.
+        Dim programa = Reflection.Assembly.LoadFrom(Path.Combine(Saida("023_VelraVio"), "VelraVio.exe"))
+        Dim componente = Activator.CreateInstance(programa.GetType("VelraVio.Model.Componente"))
+        componente.Tipo = "Modulo" : componente.Projeto = "falta.vbp" : componente.Saida = "falta.exe"
+        componente.Removidas.Add(Activator.CreateInstance(programa.GetType("VelraVio.Model.ProjetosLinhas"), 2, "B"))
+        Dim modulo = Activator.CreateInstance(programa.GetType("VelraVio.Controller.ComponenteControl"), 1, componente)
+        modulo.ArquivoProjetoOriginal = {"A", "C", "D"}
+        modulo.ArquivoModuloCarregar()
+        Assert.Equal({"A", "B", "C", "D"}, CType(modulo.LinhasArquivo, IEnumerable).Cast(Of Object).Select(Function(l) CStr(l.Linha)))
+    End Sub
 End Class

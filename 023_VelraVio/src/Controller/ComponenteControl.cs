@@ -535,9 +535,9 @@ namespace VelraVio.Controller
             // appended past the end) so the user can still see and restore them.
             foreach (var item in System.Linq.Enumerable.ToList(System.Linq.Enumerable.Where(OrigemJson.Removidas, x => !LinhasArquivo.Select(y => y.Linha.ToLower()).ToArray().Contains(x.valor.ToLower()))))
             {
-                if (item.id < LinhasArquivo.Count)
+                if (item.id - 1 < LinhasArquivo.Count)
                 {
-                    LinhasArquivo.Insert(item.id, new ArquivosComponente(item.valor, true, item.id, this));
+                    LinhasArquivo.Insert(item.id - 1, new ArquivosComponente(item.valor, true, item.id, this));
                 }
                 else
                 {
