@@ -176,7 +176,7 @@ Imports System.Diagnostics
                 Domain.SetData("DesRegr", Desregistrar)
                 Domain.SetData("ComCodeBase", ComCodeBase)
                 Domain.DoCallBack(AddressOf registrar.z) 'chamada da classe que tratará o assembly
-                Dim objErro As Object = AppDomain.CurrentDomain.GetData("Erro")
+                Dim objErro As Object = Domain.GetData("Erro")
                 If Not objErro Is Nothing Then
                     Throw CType(objErro, Exception)
                 End If

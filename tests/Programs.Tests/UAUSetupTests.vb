@@ -55,6 +55,8 @@ Public Class UAUSetupTests
             Dim saidaTexto = Rodar(PastaComArquivos(), setup, "/REGCOMP /SVC /P=orig /Fcomp.ocx:vb6")
             ' Only the service's own registration reports each component; /SVC skips the local one.
             Assert.Contains("Registrando componente comp.ocx", saidaTexto)
+            ' The service looks for it from its own folder, where it is not: regsvr32's failure comes back as an error.
+            Assert.Contains("ERRO: Erro ao registrar:  orig\comp.ocx", saidaTexto)
             ' With SETUP (a segment of its own) the service registers only once the setup named is installed.
             saidaTexto = Rodar(PastaComArquivos(), setup, "/REGCOMP /SVC /P=orig /Fcomp.ocx:vb6 /NSetupUAU /V1.0 /SETUP")
             Assert.Contains("Analisando se o setup UAU do computador é compatível...", saidaTexto)
