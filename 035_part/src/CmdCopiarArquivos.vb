@@ -26,6 +26,7 @@ Public Class CmdCopiarArquivos
             ' Parameters are split on "/", so element 1 must hold the command name. For example,
             ' "x/COPIARQ/ID=3" gives "COPIARQ" at index 1.
             Vetparams = Parametros.Split("/"c)
+            Vetparams = Array.ConvertAll(Vetparams, Function(p) p.Trim)
             If Vetparams(1).Trim.ToUpper <> "COPIARQ" Then
                 Throw New Exception("Comando na lista de parâmetros não compatível com essa classe.")
             End If
@@ -105,8 +106,7 @@ Public Class CmdCopiarArquivos
                 If Not String.IsNullOrEmpty(setupUAU.SETUPUAUVersao) Then
                     paramsSetupUAU = paramsSetupUAU + " /V" + setupUAU.SETUPUAUVersao
                 End If
-                ' Array.IndexOf matches whole elements exactly and with case, so the flag counts
-                ' only as a separate "/SVC" segment with nothing else in it.
+                ' Array.IndexOf matches whole (trimmed) elements exactly and with case.
                 If Not Array.IndexOf(Vetparams, "SVC") < 0 Then
                     paramsSetupUAU += " /SVC"
                 End If

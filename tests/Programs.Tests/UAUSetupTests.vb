@@ -40,6 +40,16 @@ Public Class UAUSetupTests
     End Sub
 
     <Fact>
+    Public Sub COPIARQ_SVC_no_meio_da_linha_registra_pelo_GerModulosSvc()
+        Using New Servico("063_part", "GerModulosSvc.exe", 8731)
+            Dim pasta = PastaComArquivos()
+            File.WriteAllText(Path.Combine(pasta, "orig", "comp.ocx"), "ocx")
+            Dim saidaTexto = Rodar(pasta, setup, "/COPIARQ /ID=0 /PO=orig /P=dest /SVC /Fcomp.ocx:vb6", caminho:=Saida("035_part"))
+            Assert.Contains("Iniciar registro dos arquivos pelo serviço UAUGerModulossvc", saidaTexto)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub REGCOMP_registra_o_componente_VB6_pelo_regsvr32()
         ' ureg unregisters the component before any is registered; one regsvr32 cannot find is reported and skipped.
         Dim saidaTexto = Rodar(PastaComArquivos(), setup, "/REGCOMP /P=orig /Ffalta.ocx:vb6 /Fcomp.ocx:vb6:ureg", caminho:=Saida("035_part"))
