@@ -21,7 +21,7 @@ Public Class RegUAUComp
         Dim p As New PublicadorCallBacks
         Dim ut As New Utils
         Dim parametros_array() As String
-        parametros_array = Parametros.Split("/")
+        parametros_array = Array.ConvertAll(Parametros.Split("/"), Function(item) item.Trim)
 
         Dim cmdInstall As New CmdExecutaSetupUAU(Parametros.ToString.Replace("REGCOMP", "SETUPSP").ToString)
         p.Executor = cmdInstall

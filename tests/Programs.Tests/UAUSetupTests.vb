@@ -67,8 +67,8 @@ Public Class UAUSetupTests
             Assert.Contains("Registrando componente comp.ocx", saidaTexto)
             ' The service looks for it from its own folder, where it is not: regsvr32's failure comes back as an error.
             Assert.Contains("ERRO: Erro ao registrar:  orig\comp.ocx", saidaTexto)
-            ' With SETUP (a segment of its own) the service registers only once the setup named is installed.
-            saidaTexto = Rodar(PastaComArquivos(), setup, "/REGCOMP /SVC /P=orig /Fcomp.ocx:vb6 /NSetupUAU /V1.0 /SETUP")
+            ' With SETUP (anywhere on the line) the service registers only once the setup named is installed.
+            saidaTexto = Rodar(PastaComArquivos(), setup, "/REGCOMP /SVC /SETUP /P=orig /Fcomp.ocx:vb6 /NSetupUAU /V1.0")
             Assert.Contains("Analisando se o setup UAU do computador é compatível...", saidaTexto)
             Assert.DoesNotContain("Registrando componente comp.ocx", saidaTexto)
         End Using
