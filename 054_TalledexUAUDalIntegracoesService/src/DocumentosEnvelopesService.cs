@@ -375,9 +375,7 @@ namespace Talledex.UAU.Dal.Integracoes.Services.SqlServer
 
             valorFull = this.RetonaSqlEnvelopes(IsGestao);
 
-            // listProcSemPerm is not part of this gate. If it is the only filter given, no WHERE
-            // is opened and its condition is never added.
-            if (!string.IsNullOrEmpty(chavesIntegracao) || codigoDoEnvelope.HasValue || !string.IsNullOrEmpty(status?.Trim()) || dataInicio.HasValue || dataFim.HasValue)
+            if (!string.IsNullOrEmpty(chavesIntegracao) || codigoDoEnvelope.HasValue || !string.IsNullOrEmpty(status?.Trim()) || dataInicio.HasValue || dataFim.HasValue || !string.IsNullOrEmpty(listProcSemPerm?.Trim()))
             {
                 valorFull += " WHERE ";
 
