@@ -76,15 +76,16 @@ Public Class IntegracaoSPCTests
     ''' <summary>
     ''' On the first remittance, the per-company configurations of the old layout become one configuration per bureau listing
     ''' their companies, with one operator for each requester and access code pair (SPC Boa Vista) or operator name (SPC
-    ''' Brasil), the old layout's document type code (NP) kept as its number, and the old rows are deleted.
+    ''' Brasil) and none for Serasa, whose old rows hold none, the old layout's document type code (NP) kept as its number,
+    ''' and the old rows are deleted.
     ''' </summary>
     <Fact>
     Public Sub RemessaSPCPassaConfiguracoesAntigasParaUmaPorIntegradoraComSeusOperadores()
         api.Executar("INSERT INTO Empresas (Codigo_emp, Desc_emp) VALUES (26020, 'SPC 26020')")
-        api.Executar("INSERT INTO Integracao (Num_int, Nome_int, Ativo_int) VALUES (26020, 'SPCBoaVista', 1), (26023, 'SPCBrasil', 1)")
+        api.Executar("INSERT INTO Integracao (Num_int, Nome_int, Ativo_int) VALUES (26020, 'SPCBoaVista', 1), (26023, 'SPCBrasil', 1), (45020, 'Serasa', 1)")
         Dim boaVista = Function(empresa As Integer, codAcesso As Integer) $"(26020, '{empresa}', '{{""IdEmpresa"":{empresa},""Ip"":""127.0.0.1"",""Porta"":1,""Solicitante"":""S26"",""CodAcesso"":""{codAcesso}"",""TipoDocumento"":""NP""}}', 1)"
         Dim brasil = Function(empresa As Integer) $"(26023, '{empresa}', '{{""IdEmpresa"":{empresa},""URL"":""http://127.0.0.1"",""Operador"":""O26""}}', 1)"
-        api.Executar($"INSERT INTO IntegracaoConfig (NumInt_intc, Configuracao_intc, Valor_intc, Ativo_intc) VALUES {boaVista(26020, 1)}, {boaVista(26021, 1)}, {boaVista(26022, 2)}, {brasil(26023)}, {brasil(26024)}")
+        api.Executar($"INSERT INTO IntegracaoConfig (NumInt_intc, Configuracao_intc, Valor_intc, Ativo_intc) VALUES {boaVista(26020, 1)}, {boaVista(26021, 1)}, {boaVista(26022, 2)}, {brasil(26023)}, {brasil(26024)}, (45020, '45020', '{{""IdEmpresa"":45020}}', 1)")
         api.Executar("INSERT INTO Pessoas (Cod_pes, Nome_pes, Tipo_pes, Cpf_pes) VALUES (26020, 'Titular 26020', 0, '86288366757')")
 
         api.Postar("IntegracaoSPC/EnviarRemessaSPC", "{""acao"":""I"",""usuario_logado"":""API"",""listaparcelastitular_selecionadas"":[" &
@@ -99,6 +100,7 @@ Public Class IntegracaoSPCTests
                       End Function
         Assert.Equal("1: 26020 26021 26022: S26 1, S26 2", migrada(26022))
         Assert.Equal("0: 26023 26024: O26 ", migrada(26024))
+        Assert.Equal("2: 45020: ", migrada(45020))
         Assert.Equal(3, CInt(JObject.Parse(CStr(api.Executar("SELECT Valor_intc FROM IntegracaoConfig WHERE Configuracao_intc = 'CFG-NEGATIVACAO' AND Valor_intc LIKE '%26022%'")))("TipoDocumento")))
     End Sub
 

@@ -1773,6 +1773,7 @@ namespace Talledex.UAU.ConfigInadimplencia.GestaoNegativacao.Configuracao
                     if (configuracoesAntigasSerasa != null && configuracoesAntigasSerasa.Count() > 0)
                     {
                         listaEmpresas = new List<IInadimplenciaEmpresaDTO>();
+                        operadores = new List<int>();
 
                         for (int i = 0; i < configuracoesAntigasSerasa.Count(); i++)
                         {
@@ -1797,9 +1798,7 @@ namespace Talledex.UAU.ConfigInadimplencia.GestaoNegativacao.Configuracao
                         infoConfiguracao.Empresas = listaEmpresas.ToArray();
                         infoConfiguracao.Integradora = 2;
                         infoConfiguracao.LimiteEnvioRegistro = 0;
-                        // No Serasa operators are read from the old records. This assignment takes
-                        // whatever ids `operadores` holds at this point, which is the list built
-                        // by the last SPC branch that ran, or an empty list if neither ran.
+                        // No Serasa operators are read from the old records, so the list is empty.
                         infoConfiguracao.Operadores = operadores.ToArray();
                         infoConfiguracao.Porta = 0;
                         infoConfiguracao.QtdDiasReinicioContagem = 0;
