@@ -339,4 +339,13 @@ Public Class ProspectTests
         api.Postar("Prospect/ExcluirDocumentoProspectPorChave", "{""cod_prospect"": 55030, ""tipo_doc"": 4, ""atualizar_pessoas"": true, ""usuario_logado"": ""ana""}")
         Assert.Equal("RG-55030", CStr(api.Executar("SELECT MAX(Registro_Doc) FROM PessoasDoc WHERE CodPes_Doc = 55030 HAVING COUNT(*) = 1")))
     End Sub
+
+    ''' <summary>A natural person's (tipo_ppt 0) addresses come back with the commercial one (type 2), the employer address only a natural person's save writes.</summary>
+    <Fact>
+    Public Sub EnderecoComercialDoProspectPessoaFisica()
+        api.Executar("INSERT INTO ProspectEndereco (NumPpt_pend, Tipo_pend, Endereco_pend, TipoEndEmp_pend) VALUES (65000, 0, 'Rua Casa', 0), (65000, 2, 'Av Trabalho', 1)")
+
+        Dim tabelas = api.Postar("Prospect/ConsultarProspectEndereco", "{""num_ppt"": 65000, ""tipo_ppt"": 0}")
+        Assert.Contains("Av Trabalho", tabelas)
+    End Sub
 End Class

@@ -83,7 +83,7 @@ Namespace Prospect
                 enderecoCob = GerProspect.ConsultarEnderecoProspectPorChave(request.num_ppt, 1)
                 Global.Talledex.UAU.DAL.UAUADODBUtil.PreencherComRecordset(ds, enderecoCob.DefaultView, "EnderecoCobranca")
 
-                If request.tipo_ppt = GerPessoas.EnumTipoPessoa.Juridica Then
+                If request.tipo_ppt = GerPessoas.EnumTipoPessoa.Fisica Then
                     'endereco comercial
                     Dim enderecoCom As New Repositorio.ProspectEndereco
                     enderecoCom = GerProspect.ConsultarEnderecoProspectPorChave(request.num_ppt, 2)
