@@ -57,17 +57,17 @@ Partial Public Class GerProspect
                 ' resolves when the prospect address row exists.
                 .Joins("PesEndereco").AddJoinCondition(.Joins("ProspectEndereco"), Repositorio._ProspectEndereco.Parameters.CodEmp_pend, DAL.WhereParameter.Operand.Equal).JoinColumn = "CodPes_pend"
 
-                ' TipoEndEmp_pend = 1 takes the address stored on the prospect's own type-2
-                ' row. Any other value, including null when there is no such row, takes the
-                ' linked person's type-0 address. That address may also be null.
-                .Query.AddResultExpression("CASE ProspectEndereco.TipoEndEmp_pend WHEN 1 THEN ProspectEndereco.Endereco_pend ELSE PesEndereco.Endereco_pend END", "Endereco_pend")
-                .Query.AddResultExpression("CASE ProspectEndereco.TipoEndEmp_pend WHEN 1 THEN ProspectEndereco.ComplEndereco_pend ELSE PesEndereco.ComplEndereco_pend END", "ComplEndereco_pend")
-                .Query.AddResultExpression("CASE ProspectEndereco.TipoEndEmp_pend WHEN 1 THEN ProspectEndereco.Bairro_pend ELSE PesEndereco.Bairro_pend END", "Bairro_pend")
-                .Query.AddResultExpression("CASE ProspectEndereco.TipoEndEmp_pend WHEN 1 THEN ProspectEndereco.CEP_pend ELSE PesEndereco.CEP_pend END", "CEP_pend")
-                .Query.AddResultExpression("CASE ProspectEndereco.TipoEndEmp_pend WHEN 1 THEN ProspectEndereco.ReferEnd_pend ELSE PesEndereco.ReferEnd_pend END", "ReferEnd_pend")
-                .Query.AddResultExpression("CASE ProspectEndereco.TipoEndEmp_pend WHEN 1 THEN ProspectEndereco.NomeEmp_pend ELSE PesEndereco.NomeEmp_pend END", "NomeEmp_pend")
-                .Query.AddResultExpression("CASE ProspectEndereco.TipoEndEmp_pend WHEN 1 THEN ProspectEndereco.Cidade_pend ELSE PesEndereco.Cidade_pend END", "Cidade_pend")
-                .Query.AddResultExpression("CASE ProspectEndereco.TipoEndEmp_pend WHEN 1 THEN ProspectEndereco.UF_pend ELSE PesEndereco.UF_pend END", "UF_pend")
+                ' TipoEndEmp_pend = 0 (employer not registered) takes the prospect's own type-2 row.
+                ' Any other value, including null when there is no such row, takes the registered
+                ' employer's (CodEmp_pend) type-0 address. That address may also be null.
+                .Query.AddResultExpression("CASE ProspectEndereco.TipoEndEmp_pend WHEN 0 THEN ProspectEndereco.Endereco_pend ELSE PesEndereco.Endereco_pend END", "Endereco_pend")
+                .Query.AddResultExpression("CASE ProspectEndereco.TipoEndEmp_pend WHEN 0 THEN ProspectEndereco.ComplEndereco_pend ELSE PesEndereco.ComplEndereco_pend END", "ComplEndereco_pend")
+                .Query.AddResultExpression("CASE ProspectEndereco.TipoEndEmp_pend WHEN 0 THEN ProspectEndereco.Bairro_pend ELSE PesEndereco.Bairro_pend END", "Bairro_pend")
+                .Query.AddResultExpression("CASE ProspectEndereco.TipoEndEmp_pend WHEN 0 THEN ProspectEndereco.CEP_pend ELSE PesEndereco.CEP_pend END", "CEP_pend")
+                .Query.AddResultExpression("CASE ProspectEndereco.TipoEndEmp_pend WHEN 0 THEN ProspectEndereco.ReferEnd_pend ELSE PesEndereco.ReferEnd_pend END", "ReferEnd_pend")
+                .Query.AddResultExpression("CASE ProspectEndereco.TipoEndEmp_pend WHEN 0 THEN ProspectEndereco.NomeEmp_pend ELSE PesEndereco.NomeEmp_pend END", "NomeEmp_pend")
+                .Query.AddResultExpression("CASE ProspectEndereco.TipoEndEmp_pend WHEN 0 THEN ProspectEndereco.Cidade_pend ELSE PesEndereco.Cidade_pend END", "Cidade_pend")
+                .Query.AddResultExpression("CASE ProspectEndereco.TipoEndEmp_pend WHEN 0 THEN ProspectEndereco.UF_pend ELSE PesEndereco.UF_pend END", "UF_pend")
 
 
                 .Query.Load()

@@ -348,4 +348,14 @@ Public Class ProspectTests
         Dim tabelas = api.Postar("Prospect/ConsultarProspectEndereco", "{""num_ppt"": 65000, ""tipo_ppt"": 0}")
         Assert.Contains("Av Trabalho", tabelas)
     End Sub
+
+    ''' <summary>A prospect's additional data brings its employer's address from its own commercial address (type 2) when the employer is not a registered company (TipoEndEmp_pend 0).</summary>
+    <Fact>
+    Public Sub DadosAdicionaisTrazemOEnderecoComercialProprio()
+        api.Executar("INSERT INTO ProspectFis (NumPpt_ppf, Sexo_ppf) VALUES (65001, 1)")
+        api.Executar("INSERT INTO ProspectEndereco (NumPpt_pend, Tipo_pend, Endereco_pend, NomeEmp_pend, TipoEndEmp_pend) VALUES (65001, 2, 'Av Trabalho', 'Loja Sul', 0)")
+
+        Dim linha = JArray.Parse(api.Postar("Prospect/ConsultarDadosAdicionaisProspect", "{""cod_prospect"": 65001}"))(0)("DadosAdicionais")(1)
+        Assert.Equal("Av Trabalho Loja Sul", $"{linha("Endereco_pend")} {linha("NomeEmp_pend")}")
+    End Sub
 End Class
