@@ -1462,8 +1462,8 @@ Public Class GerWorkFlow
             pendencias.Joins("PassoWorkflowPend").QdoL_pen.JoinColumn = Repositorio.PassoWorkflowPend.ColumnNames.QdoLPen_pwfp
             pendencias.Joins("PassoWorkflowPend").Num_pen.JoinColumn = Repositorio.PassoWorkflowPend.ColumnNames.NumPen_pwfp
 
-            ' The task statuses 1 and 3 are passed as literal text to the IN list.
-            pendencias.Where.Status_pen.Operator = DAL.WhereParameter.Operand.CustomIn
+            ' Active tasks: neither resolved (1) nor cancelled (3), passed as literal text to NOT IN.
+            pendencias.Where.Status_pen.Operator = DAL.WhereParameter.Operand.NotIn
             pendencias.Where.Status_pen.Value = "1, 3"
 
             Using passoPendFiltro As New PassoWorkflowPend

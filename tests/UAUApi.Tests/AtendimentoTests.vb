@@ -370,4 +370,22 @@ Public Class AtendimentoTests
         Assert.Contains("O número da pendência é obrigatório!", recusa("ConsultarPendencia", "{""numero"":0,""responsavel_resolucao"":""U31850""}"))
         Assert.Contains("O responsável pela resolução da pendência é obrigatório", recusa("ConsultarPendencia", "{""numero"":1}"))
     End Sub
+
+    ''' <summary>Resolving the last open pendency of a ticket's workflow closes the ticket (one that needs no return, RetorAten_atd 1): the resolved pendency no longer counts as an active one.</summary>
+    <Fact>
+    Public Sub UltimaPendenciaResolvidaEncerraOAtendimento()
+        api.Executar("INSERT INTO Usuarios (Login_usr, Nome_usr, RepresentaGrupo_usr, RepresentaDepartamento_usr) VALUES ('gm65', 'Resolve 65', 0, 0)")
+        api.Executar("INSERT INTO UsrProg (User_up, Prog_up, Atrib_up) VALUES ('gm65', 'GEPENDEN', 126)")
+        api.Executar("INSERT INTO Pendencia (QuemR_Pen, QdoL_pen, Num_pen, Desc_pen, QuemL_pen, DtPrev_pen, Status_pen, ComEmail_pen, NumDoc_pen, Empresa_pen) " &
+            "VALUES ('gm65', '2026-08-03 08:00:00', 1, 'Trocar piso 65', 'lanc65', '2026-08-07', 0, 0, '', 1)")
+        api.Executar("INSERT INTO PassoWorkflowPend (NumVtwf_pwfp, NumPasso_pwfp, UsrResp_pwfp, QuemRPen_pwfp, QdoLPen_pwfp, NumPen_pwfp) VALUES (65000, 1, 'gm65', 'gm65', '2026-08-03 08:00:00', 1)")
+        api.Executar("INSERT INTO Atendimento (Num_atd, CodCateg_atd, Descr_atd, Status_atd, CodPes_atd, NumVtwf_atd, RetorAten_atd, UsrRespon_atd, UsrCad_atd, DataCad_atd, DataPrevista_atd) " &
+            "VALUES (65000, 'AT65000', 'Piso solto', 0, 65000, 65000, 1, 'gm65', 'gm65', '2026-08-01', '2026-08-10')")
+
+        api.Postar("Atendimento/GerenciaManutencaoPendencia", "{""pend_info"":{""quemr_pen"":""gm65"",""qdol_pen"":""2026-08-03T08:00:00"",""num_pen"":1,""desc_pen"":""Trocar piso 65"",""queml_pen"":""lanc65""," &
+            """qdor_pen"":""2026-08-05T16:00:00"",""dtprev_pen"":""2026-08-07T00:00:00"",""status_pen"":1,""comemail_pen"":0,""numdoc_pen"":"""",""empresa_pen"":1}," &
+            """pendobs_info"":{""num_pdo"":1,""quemrpen_pdo"":""gm65"",""qdolpen_pdo"":""2026-08-03T08:00:00"",""numpen_pdo"":1,""usrcad_pdo"":""gm65"",""obs_pdo"":""Piso trocado"",""datacad_pdo"":""2026-08-05T16:00:00"",""tipo_pdo"":0}," &
+            """pendpasso_info"":{""quemrpen_ppwpr"":""gm65"",""qdolpen_ppwpr"":""2026-08-03T08:00:00"",""numpen_ppwpr"":1}}")
+        Assert.Equal(1L, CLng(api.Executar("SELECT Status_atd FROM Atendimento WHERE Num_atd = 65000 AND DataFim_atd IS NOT NULL")))
+    End Sub
 End Class
