@@ -48,4 +48,53 @@ Public Class ListaPrecoReferenciaTests
         Assert.Equal({"Consulta 8120"}, listas.Select(Function(l) CStr(l("Descricao"))))
         Assert.Equal("U8120", CStr(listas(0)("UsuarioAlteracao")))
     End Sub
+
+    ''' <summary>Inserts list 'Lista tag' (open) with input Itag (unit M3) and supplier tag, who holds the item unless told not; the list's number.</summary>
+    Private Function ListaComItemDoFornecedor(tag As Integer, Optional fornecedorTemItem As Boolean = True) As Object
+        api.Executar($"INSERT INTO Pessoas (Cod_pes, Nome_pes) VALUES ({tag}, 'Fornecedor {tag}'); INSERT INTO InsumosGeral (Cod_ins, Descr_ins, Unid_ins) VALUES ('I{tag}', 'Cimento', 'M3')")
+        Dim lista = api.Executar($"INSERT INTO ListaPrecoReferencia (Descricao_lpr, Status_lpr) VALUES ('Lista {tag}', 0); SELECT NumLista_lpr FROM ListaPrecoReferencia WHERE Descricao_lpr = 'Lista {tag}'")
+        api.Executar($"INSERT INTO ItensListaPrecoReferencia (NumLista_ilpr, CodIns_ilpr, Unidade_ilpr) VALUES ({lista}, 'I{tag}', 'M3'); " &
+            $"INSERT INTO ListaPrecoReferForn (NumLista_lprf, CodForn_lprf, Status_lprf) VALUES ({lista}, {tag}, 0)")
+        If fornecedorTemItem Then api.Executar($"INSERT INTO ItensListaPrecoReferForn (NumLista_ilprf, CodIns_ilprf, CodForn_ilprf, Preco_ilprf, UsrAlt_ilprf) VALUES ({lista}, 'I{tag}', {tag}, 3, 'U{tag}')")
+        Return lista
+    End Function
+
+    ''' <summary>A supplier's items of a list come back with the supplier's name and the input's description.</summary>
+    <Fact>
+    Public Sub ItensDaListaDoFornecedorVemComNomeEDescricao()
+        Dim lista = ListaComItemDoFornecedor(60010)
+        Dim itens = CType(JArray.Parse(api.Postar("ListaPrecoReferencia/ConsultarItensListaPrecoReferenciaPorFornecedor",
+            $"{{""codigo_fornecedor"":60010,""numero_lista"":{lista}}}"))(0), JObject).Properties().First().Value.Skip(1)
+        Assert.Equal({"I60010 Fornecedor 60010 Cimento"}, itens.Select(Function(i) $"{i("CodIns_ilprf")} {i("Nome_pes")} {i("Descr_ins")}"))
+    End Sub
+
+    ''' <summary>A person marked supplier of a company (PesSGQ) is linked; one only client of it is not.</summary>
+    <Fact>
+    Public Sub VinculoDeFornecedorComEmpresa()
+        api.Executar("INSERT INTO PesSGQ (CodPessoas_pes, Emp_pes, Fornecedor_pes, Cliente_pes) VALUES (60020, 32759, 1, 0), (60021, 32759, 0, 1)")
+        Assert.Equal("true", api.Postar("ListaPrecoReferencia/ExisteVinculoFornecedordaEmpresa", "{""codigo_pessoa"":60020}"))
+        Assert.Equal("false", api.Postar("ListaPrecoReferencia/ExisteVinculoFornecedordaEmpresa", "{""codigo_pessoa"":60021}"))
+    End Sub
+
+    ''' <summary>A supplier's budgeted price of an item of an open list, in the list's unit, is written.</summary>
+    <Fact>
+    Public Sub PrecoDoItemDoFornecedorEGravado()
+        Dim lista = ListaComItemDoFornecedor(60030)
+        Dim resposta = JArray.Parse(api.Postar("ListaPrecoReferencia/GravarItensPrecoReferenciaForn",
+            $"{{""numero_lista"":{lista},""codigo_fornecedor"":60030,""listaitemprecoreferencia_forn"":[{{""CodFornecedor"":60030,""NumeroLista"":{lista},""CodIns"":""I60030"",""CodUnIns"":""M3"",""PrecoOrcadoIns"":12.5}}]}}"))
+        Assert.Equal("OK", CStr(resposta(0)))
+        Assert.Equal(12.5D, Convert.ToDecimal(api.Executar($"SELECT Preco_ilprf FROM ItensListaPrecoReferForn WHERE NumLista_ilprf = {lista} AND CodForn_ilprf = 60030")))
+    End Sub
+
+    ''' <summary>A supplier put on a list with an input the list lacks: the supplier's item and the list's item (in the input's unit) are written.</summary>
+    <Fact>
+    Public Sub FornecedorInseridoComSeuItem()
+        api.Permitir("ALLISTAPRECOREF")
+        Dim lista = ListaComItemDoFornecedor(60040, False)
+        api.Executar("INSERT INTO InsumosGeral (Cod_ins, Descr_ins, Unid_ins) VALUES ('I60041', 'Areia', 'M3')")
+        api.Postar("ListaPrecoReferencia/InserirFornecedores", $"{{""NumeroLista"":{lista},""CodigoFornecedor"":60040,""ValorMinimoPedFOB"":0,""ValorMinimoPedCIF"":0,""DataInicio"":""2026-01-01"",""DataTermino"":""2026-12-31"",""Contato"":""Ana""," &
+            """ItensPorFornecedor"":[{""CodigoItem"":""I60041"",""PrecoItem"":7,""QtdeMinima"":0,""Multiplo"":1,""DiasEntrega"":5,""TipoFrete"":0}]}")
+        Assert.Equal("7 M3", CStr(api.Executar($"SELECT CAST(f.Preco_ilprf AS INT) || ' ' || r.Unidade_ilpr FROM ItensListaPrecoReferForn f JOIN ItensListaPrecoReferencia r " &
+            $"ON r.NumLista_ilpr = f.NumLista_ilprf AND r.CodIns_ilpr = f.CodIns_ilprf WHERE f.NumLista_ilprf = {lista} AND f.CodForn_ilprf = 60040")))
+    End Sub
 End Class
