@@ -49,6 +49,14 @@ Public Class ListaPrecoReferenciaTests
         Assert.Equal("U8120", CStr(listas(0)("UsuarioAlteracao")))
     End Sub
 
+    ''' <summary>A list's payment-days rule (RegraDiasPgto) comes from its rule column, not from its number of days.</summary>
+    <Fact>
+    Public Sub ListaConsultadaTrazSuaRegraDeDiasDePagamento()
+        Dim lista = api.Executar("INSERT INTO ListaPrecoReferencia (Descricao_lpr, Status_lpr, Tipo_lpr, DataVal_lpr, DataAlt_lpr, UrsAlt_lpr, RegraDiasPgto_lpr, DiasPagamento_lpr) " &
+            "VALUES ('Regra 60050', 0, 0, '2026-12-31', '2026-01-01', 'U60050', 1, 30); SELECT NumLista_lpr FROM ListaPrecoReferencia WHERE Descricao_lpr = 'Regra 60050'")
+        Assert.Equal("1", CStr(JArray.Parse(api.Postar("ListaPrecoReferencia/ConsultarListaPrecoReferencia", $"{{""NumeroLista"":{lista}}}"))(0)("RegraDiasPgto")))
+    End Sub
+
     ''' <summary>Inserts list 'Lista tag' (open) with input Itag (unit M3) and supplier tag, who holds the item unless told not; the list's number.</summary>
     Private Function ListaComItemDoFornecedor(tag As Integer, Optional fornecedorTemItem As Boolean = True) As Object
         api.Executar($"INSERT INTO Pessoas (Cod_pes, Nome_pes) VALUES ({tag}, 'Fornecedor {tag}'); INSERT INTO InsumosGeral (Cod_ins, Descr_ins, Unid_ins) VALUES ('I{tag}', 'Cimento', 'M3')")

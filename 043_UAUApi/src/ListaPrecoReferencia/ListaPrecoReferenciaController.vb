@@ -196,7 +196,7 @@ Namespace ListaPrecoReferencia
                         .CodigoServicoFrete = If(IsDBNull(item("CodServFrete_lpr")), Nothing, item("CodServFrete_lpr").ToString),
                         .ControlaEstoque = If(IsDBNull(item("ControlaEst_lpr")), Nothing, item("ControlaEst_lpr").ToString),
                         .AcompanharEntrega = If(IsDBNull(item("AcompEntrega_lpr")), Nothing, item("AcompEntrega_lpr").ToString),
-                        .RegraDiasPgto = If(IsDBNull(item("DiasPagamento_lpr")), Nothing, item("DiasPagamento_lpr").ToString)
+                        .RegraDiasPgto = If(IsDBNull(item("RegraDiasPgto_lpr")), Nothing, item("RegraDiasPgto_lpr").ToString)
                         }).ToList
 
                 For Each item In ListastheSQL
