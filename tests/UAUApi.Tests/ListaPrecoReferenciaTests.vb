@@ -105,4 +105,15 @@ Public Class ListaPrecoReferenciaTests
         Assert.Equal("7 M3", CStr(api.Executar($"SELECT CAST(f.Preco_ilprf AS INT) || ' ' || r.Unidade_ilpr FROM ItensListaPrecoReferForn f JOIN ItensListaPrecoReferencia r " &
             $"ON r.NumLista_ilpr = f.NumLista_ilprf AND r.CodIns_ilpr = f.CodIns_ilprf WHERE f.NumLista_ilprf = {lista} AND f.CodForn_ilprf = 60040")))
     End Sub
+
+    ''' <summary>A supplier given by CNPJ alone (no code) is found by it and gets its item.</summary>
+    <Fact>
+    Public Sub FornecedorDadoSoPeloCnpjRecebeSeuItem()
+        api.Permitir("ALLISTAPRECOREF")
+        Dim lista = ListaComItemDoFornecedor(60060, False)
+        api.Executar("UPDATE Pessoas SET Cpf_pes = '60060000000106', AtInat_pes = 0 WHERE Cod_pes = 60060")
+        api.Postar("ListaPrecoReferencia/InserirFornecedores", $"{{""NumeroLista"":{lista},""CPFCNPJ"":""60060000000106"",""ValorMinimoPedFOB"":0,""ValorMinimoPedCIF"":0,""DataInicio"":""2026-01-01"",""DataTermino"":""2026-12-31"",""Contato"":""Ana""," &
+            """ItensPorFornecedor"":[{""CodigoItem"":""I60060"",""PrecoItem"":7,""QtdeMinima"":0,""Multiplo"":1,""DiasEntrega"":5,""TipoFrete"":0}]}")
+        Assert.Equal(1, Convert.ToInt32(api.Executar($"SELECT COUNT(*) FROM ItensListaPrecoReferForn WHERE NumLista_ilprf = {lista} AND CodForn_ilprf = 60060")))
+    End Sub
 End Class

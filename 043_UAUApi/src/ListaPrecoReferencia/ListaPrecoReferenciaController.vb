@@ -317,7 +317,7 @@ Namespace ListaPrecoReferencia
                     Resultado.Mensagem = "Só é permitido inserir itens quando a lista de preço referência estiver no status '0 - Em aberto'!"
                 End If
 
-                If CBool(request.CodigoFornecedor) Then
+                If CBool(request.CodigoFornecedor.GetValueOrDefault()) Then
                     If complGerPessoas.ConsultarPessoasPorChave(request.CodigoFornecedor).RowCount = 0 Then
                         Resultado.Mensagem = $"O código do fornecedor {request.CodigoFornecedor} não está cadastrado no sistema."
                     End If
