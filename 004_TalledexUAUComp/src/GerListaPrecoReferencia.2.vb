@@ -323,7 +323,6 @@ Partial Public Class GerListaPrecoReferencia
                         Else
                             item.ResultadoAtualizacao = False
                             res.Sucesso = False
-                            res.Continua = True
                             ' Only failures that set Continua False, here a changed unit, add
                             ' their message to the batch result. Other failed items are only
                             ' flagged through ResultadoAtualizacao.

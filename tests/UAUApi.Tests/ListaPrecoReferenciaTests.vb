@@ -62,7 +62,7 @@ Public Class ListaPrecoReferenciaTests
         api.Executar($"INSERT INTO Pessoas (Cod_pes, Nome_pes) VALUES ({tag}, 'Fornecedor {tag}'); INSERT INTO InsumosGeral (Cod_ins, Descr_ins, Unid_ins) VALUES ('I{tag}', 'Cimento', 'M3')")
         Dim lista = api.Executar($"INSERT INTO ListaPrecoReferencia (Descricao_lpr, Status_lpr) VALUES ('Lista {tag}', 0); SELECT NumLista_lpr FROM ListaPrecoReferencia WHERE Descricao_lpr = 'Lista {tag}'")
         api.Executar($"INSERT INTO ItensListaPrecoReferencia (NumLista_ilpr, CodIns_ilpr, Unidade_ilpr) VALUES ({lista}, 'I{tag}', 'M3'); " &
-            $"INSERT INTO ListaPrecoReferForn (NumLista_lprf, CodForn_lprf, Status_lprf) VALUES ({lista}, {tag}, 0)")
+            $"INSERT INTO ListaPrecoReferForn (NumLista_lprf, CodForn_lprf, Status_lprf, UsrAlt_lprf) VALUES ({lista}, {tag}, 0, 'U{tag}')")
         If fornecedorTemItem Then api.Executar($"INSERT INTO ItensListaPrecoReferForn (NumLista_ilprf, CodIns_ilprf, CodForn_ilprf, Preco_ilprf, UsrAlt_ilprf) VALUES ({lista}, 'I{tag}', {tag}, 3, 'U{tag}')")
         Return lista
     End Function
@@ -115,5 +115,14 @@ Public Class ListaPrecoReferenciaTests
         api.Postar("ListaPrecoReferencia/InserirFornecedores", $"{{""NumeroLista"":{lista},""CPFCNPJ"":""60060000000106"",""ValorMinimoPedFOB"":0,""ValorMinimoPedCIF"":0,""DataInicio"":""2026-01-01"",""DataTermino"":""2026-12-31"",""Contato"":""Ana""," &
             """ItensPorFornecedor"":[{""CodigoItem"":""I60060"",""PrecoItem"":7,""QtdeMinima"":0,""Multiplo"":1,""DiasEntrega"":5,""TipoFrete"":0}]}")
         Assert.Equal(1, Convert.ToInt32(api.Executar($"SELECT COUNT(*) FROM ItensListaPrecoReferForn WHERE NumLista_ilprf = {lista} AND CodForn_ilprf = 60060")))
+    End Sub
+
+    ''' <summary>An item whose unit was changed stops the confirmation, whatever the order of the other items that fail.</summary>
+    <Fact>
+    Public Sub UnidadeAlteradaImpedeAConfirmacaoMesmoAntesDeOutraFalha()
+        Dim lista = ListaComItemDoFornecedor(60070)
+        api.Postar("ListaPrecoReferencia/GravarItensPrecoReferenciaForn", $"{{""numero_lista"":{lista},""codigo_fornecedor"":60070,""confirmar_lista"":1,""listaitemprecoreferencia_forn"":[" &
+            String.Join(",", {"I60070", "I60071"}.Select(Function(c) $"{{""CodFornecedor"":60070,""NumeroLista"":{lista},""CodIns"":""{c}"",""CodUnIns"":""KG"",""PrecoOrcadoIns"":5}}")) & "]}")
+        Assert.Equal(0, Convert.ToInt32(api.Executar($"SELECT Status_lprf FROM ListaPrecoReferForn WHERE NumLista_lprf = {lista} AND CodForn_lprf = 60070")))
     End Sub
 End Class
