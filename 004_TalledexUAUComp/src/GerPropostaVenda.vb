@@ -117,13 +117,13 @@ Partial Public Class GerPropostaVenda
                     ' doubled. The second argument is the comma separator.
                     strSql = "SELECT * FROM fn_ListEmpObr('" & strEmpObra.Trim.Replace("'", "''") & "',',')"
 
-                    oProposta.Joins.Add(strSql, "EmpObras", JoinParameter.enumJoinType.LEFT, True)
+                    oProposta.Joins.Add(strSql, "EmpObras", JoinParameter.enumJoinType.Inner, True)
                     oProposta.Joins("EmpObras").Empresa_pven.JoinColumn = "Empresa"
                     oProposta.Joins("EmpObras").Obra_pven.JoinColumn = "Obra"
                 Case EnumOpcaoConsultaProposta.EmpNumProp
                     strSql = "SELECT * FROM fn_ListEmpObr('" & strEmpObra.Trim.Replace("'", "''") & "',',')"
 
-                    oProposta.Joins.Add(strSql, "EmpObras", JoinParameter.enumJoinType.LEFT, True)
+                    oProposta.Joins.Add(strSql, "EmpObras", JoinParameter.enumJoinType.Inner, True)
                     oProposta.Joins("EmpObras").Empresa_pven.JoinColumn = "Empresa"
                     oProposta.Joins("EmpObras").Obra_pven.JoinColumn = "Obra"
                     oProposta.Where.NumProp_pven.Operator = WhereParameter.Operand.Equal
