@@ -404,12 +404,13 @@ Partial Public Class GerPropostaVenda
 
                             Using objPropostaParcelaAux As New Repositorio.PropostaParcela
 
-                                ' Dates whose flag is off, or whose column is null, reach
-                                ' UpdatePropostaParcela as Date.MinValue.
+                                ' The interest and index dates start as stored, so with their flag off
+                                ' they are written back unchanged, as the second interest date is. The
+                                ' others, and a null column, reach UpdatePropostaParcela as Date.MinValue.
                                 Dim datVencPropostaPagamento As Date = Date.MinValue
                                 Dim datVencTituloParc1 As Date = Date.MinValue
-                                Dim datJurParc As Date = Date.MinValue
-                                Dim datReajParc As Date = Date.MinValue
+                                Dim datJurParc As Date = objPropostaParcela.DataJurParc_ppar
+                                Dim datReajParc As Date = objPropostaParcela.DataIdxParc_ppar
                                 Dim datSegJurosParc As Date = Date.MinValue
                                 Dim datProxPer As Date = Date.MinValue
 
