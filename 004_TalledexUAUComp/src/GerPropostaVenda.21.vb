@@ -239,7 +239,7 @@ Partial Public Class GerPropostaVenda
 					End If
 				End If
 
-				If propInfo.TipoVenda_pven = 1 And propInfo.TipoVenda_pven = 2 AndAlso Not rsPersPrecosVenda.EOF Then
+				If (propInfo.TipoVenda_pven = 1 Or propInfo.TipoVenda_pven = 2) AndAlso Not rsPersPrecosVenda.EOF Then
 					If Not IsNothing(oPropCustaRet) AndAlso Not IsNothing(oPropCustaRetParc) Then
 						oPropCustaRet.DefaultView.MoveFirst()
 						oPropCustaRetParc.DefaultView.MoveFirst()

@@ -75,4 +75,18 @@ Public Class PropostasTests
         Assert.Equal(97000D, CDec(proposta.GetColumn("ValTotLiquido")))
         Assert.Equal("Moradia", CStr(proposta.GetColumn("Descr_fin")))
     End Sub
+    <Fact>
+    Public Sub AluguelComUnidadeQueRetemOPrimeiroAluguelPedeAMesmaRetencao()
+        ' A rental proposal (type 1) of a unit that retains the first rent, sent with no retention: the retention checks of
+        ' rental contracts (1 and 2) refuse it for not having the unit's option.
+        _banco.Executar("INSERT INTO UnidadePer (Empresa_unid, Obra_unid, Prod_unid, NumPer_unid, Qtde_unid, ValPreco_unid, Vendido_unid) VALUES (32765, 'H6', 70020, 70021, 1, 1000, 0)")
+        _banco.Executar("INSERT INTO UnidadeDetalhe (Empresa_udt, Prod_udt, NumPer_udt, TipoContrato_udt, ReterPrimAluguel_udt, PorcPrimAluguel_udt, QtdeParcPrimAluguel_udt) VALUES (32765, 70020, 70021, 1, 1, 0, 0)")
+        _banco.Executar("INSERT INTO PlanProd (Empresa_ppl, Obra_ppl, Prod_ppl, QtdeVen_ppl, Contrato_ppl, Item_ppl, Controle_ppl) VALUES (32765, 'H6', 70020, 1, 1, '1', 0)")
+        Dim itens As New Talledex.UAU.Repositorio.PropostaItens
+        itens.AddNew(New Talledex.UAU.Repositorio.PropostaItensInfo With {.Empresa_pit = 32765, .Prod_pit = 70020, .NumPer_pit = 70021, .PrecoProd_pit = 1000, .Qtde_pit = 1, .Contrato_pit = 1, .Item_pit = "1"})
+        Dim proposta As New Talledex.UAU.Repositorio.PropostaVendaInfo With {.Empresa_pven = 32765, .Obra_pven = "H6", .TipoVenda_pven = 1, .ValorTot_pven = 1000}
+
+        Assert.Equal("A personalização selecionada deve ter a mesma opção de Reter 1º Aluguel.",
+                     New Talledex.UAU.Comp.GerPropostaVenda().ValidarDadosPropostaItens(itens, proposta, Nothing, Nothing, Nothing, Nothing, "ana"))
+    End Sub
 End Class
