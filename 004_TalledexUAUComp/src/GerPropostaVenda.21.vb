@@ -291,7 +291,7 @@ Partial Public Class GerPropostaVenda
 						End If
 						If Not IsNothing(oPropCustaRet) Then
 							oPropCustaRet.DefaultView.MoveFirst()
-							While oPropCustaRet.DefaultView.EOF()
+							While Not oPropCustaRet.DefaultView.EOF()
 								If oPropCustaRet.DefaultView.Fields("ValMaximo_pcr").Value > valPrimeiraParcelaAluguel Then
 									oResultado = "O valor da retenção não poderá ser maior que o valor da 1ª parcela."
 									Return oResultado

@@ -89,4 +89,25 @@ Public Class PropostasTests
         Assert.Equal("A personalização selecionada deve ter a mesma opção de Reter 1º Aluguel.",
                      New Talledex.UAU.Comp.GerPropostaVenda().ValidarDadosPropostaItens(itens, proposta, Nothing, Nothing, Nothing, Nothing, "ana"))
     End Sub
+    <Fact>
+    Public Sub RetencaoDoPrimeiroAluguelNaoPassaDoValorDaPrimeiraParcela()
+        ' A rental proposal retaining the first rent as its unit does (100% in one installment), whose retention
+        ' (2000) is more than its first rent installment (1000): refused for the retention's value.
+        _banco.Executar("INSERT INTO UnidadePer (Empresa_unid, Obra_unid, Prod_unid, NumPer_unid, Qtde_unid, ValPreco_unid, Vendido_unid) VALUES (32766, 'H6', 70030, 70031, 1, 1000, 0)")
+        _banco.Executar("INSERT INTO UnidadeDetalhe (Empresa_udt, Prod_udt, NumPer_udt, TipoContrato_udt, ReterPrimAluguel_udt, PorcPrimAluguel_udt, QtdeParcPrimAluguel_udt) VALUES (32766, 70030, 70031, 1, 1, 100, 1)")
+        _banco.Executar("INSERT INTO PlanProd (Empresa_ppl, Obra_ppl, Prod_ppl, QtdeVen_ppl, Contrato_ppl, Item_ppl, Controle_ppl) VALUES (32766, 'H6', 70030, 1, 1, '1', 0)")
+        Dim itens As New Talledex.UAU.Repositorio.PropostaItens
+        itens.AddNew(New Talledex.UAU.Repositorio.PropostaItensInfo With {.Empresa_pit = 32766, .Prod_pit = 70030, .NumPer_pit = 70031, .PrecoProd_pit = 1000, .Qtde_pit = 1, .Contrato_pit = 1, .Item_pit = "1"})
+        Dim retencao As New Talledex.UAU.Repositorio.PropostaCustasRetencao
+        retencao.AddNew(New Talledex.UAU.Repositorio.PropostaCustasRetencaoInfo With {.ValMaximo_pcr = 2000})
+        Dim retencaoParcelas As New Talledex.UAU.Repositorio.PropostaCustasRetencaoParcela
+        retencaoParcelas.AddNew(New Talledex.UAU.Repositorio.PropostaCustasRetencaoParcelaInfo With {.NumParc_pcrp = "1", .CapRepasse_pcrp = "", .DataVenc_pcrp = #2024-05-01#, .ValRetencao_pcrp = 2000})
+        Dim parcelas As New Talledex.UAU.Repositorio.PropostaParcela
+        parcelas.AddNew(New Talledex.UAU.Repositorio.PropostaParcelaInfo With {.NumParc_ppar = 1, .NumParcGer_ppar = 1, .Tipo_pPar = "P", .CodTv_ppar = "M", .CodIdx_ppar = "I",
+                        .Data_ppar = #2024-05-01#, .DataParc_ppar = #2024-05-01#, .DataIdxParc_ppar = #2024-05-01#, .DataJurParc_ppar = #2024-05-01#, .Valor_ppar = 1000})
+        Dim proposta As New Talledex.UAU.Repositorio.PropostaVendaInfo With {.Empresa_pven = 32766, .Obra_pven = "H6", .TipoVenda_pven = 1, .ValorTot_pven = 1000}
+
+        Assert.Equal("O valor da retenção não poderá ser maior que o valor da 1ª parcela.",
+                     New Talledex.UAU.Comp.GerPropostaVenda().ValidarDadosPropostaItens(itens, proposta, retencao, retencaoParcelas, parcelas, Nothing, "ana"))
+    End Sub
 End Class
