@@ -467,8 +467,16 @@ Partial Public Class GerProcessoPagamento
 
     Private Sub ExcluirAprovacao(infoAprovEmissao As Repositorio.AprovEmissaoInfo)
         Try
+            ' The approval of the installment by the user the info names: the table's key (Num_apv) is never filled in.
             Using Aprovacao As New Repositorio.AprovEmissao
-                Aprovacao.Delete(infoAprovEmissao)
+                With Aprovacao.Where
+                    .Empresa_apv.Value = infoAprovEmissao.Empresa_apv
+                    .Obra_apv.Value = infoAprovEmissao.Obra_apv
+                    .NumProc_apv.Value = infoAprovEmissao.NumProc_apv
+                    .NumParc_apv.Value = infoAprovEmissao.NumParc_apv
+                    .Quem_apv.Value = infoAprovEmissao.Quem_apv
+                End With
+                Aprovacao.Query.DeleteFromQuery("AND")
             End Using
         Catch ex As Exception
             Throw

@@ -142,4 +142,20 @@ Public Class ProcessoPagamentoTests
         Assert.Equal("true", api.Postar("ProcessoPagamento/AlterarProcessoPagamentoObservacao", "{""codigo_empresa"":31206,""codigo_obra"":""P3126"",""numero_processo"":1,""numero_parcela"":1,""observacao"":""  ""}"))
         Assert.Equal(DBNull.Value, api.Executar("SELECT ObsPag_Proc FROM Parc_Proc WHERE Empresa_proc = 31206"))
     End Sub
+
+    ''' <summary>An approval taken back (aprovaro_processo 0) by the one who gave it removes that approval, and the installment is not approved.</summary>
+    <Fact>
+    Public Sub AprovacaoDesfeitaRemoveAAprovacaoDoUsuario()
+        api.Permitir("FICHEQUEEMISSAO")
+        api.Executar("INSERT INTO Empresas (Codigo_emp, Desc_emp) VALUES (32757, 'Empresa 32757')")
+        api.Executar("INSERT INTO Obras (Empresa_obr, Cod_obr, Descr_obr, Status_obr) VALUES (32757, 'H3B', 'Torre', 0)")
+        api.Executar("INSERT INTO Dados_Proc (Empresa_proc, Obra_Proc, Num_Proc, TipoDoc_Proc, Contrato_Proc) VALUES (32757, 'H3B', 1, 1, 0)")
+        api.Executar("INSERT INTO Parc_Proc (Empresa_proc, Obra_Proc, Num_Proc, NumParc_Proc, StatusParc_proc, ValorParc_Proc, AcrescParc_Proc, DescParc_Proc, Conf_Proc) VALUES (32757, 'H3B', 1, 1, 0, 800, 0, 0, '')")
+        Dim aprovar = Sub(aprovacao As Integer) api.Postar("ProcessoPagamento/AprovarProcesso", "{""cod_empresa"": 32757, ""cod_obra"": ""H3B"", ""numero_processo"": ""1"", ""numero_parcela"": ""1"", " &
+                                                           $"""tipo_processo"": 0, ""aprovaro_processo"": {aprovacao}, ""login_usuario"": ""ANA""}}")
+        aprovar(1)
+        aprovar(0)
+
+        Assert.Equal("0 0", api.Executar("SELECT CAST((SELECT COUNT(*) FROM AprovEmissao WHERE Empresa_apv = 32757) AS VARCHAR) + ' ' + CAST(ConfEmissao_Proc AS VARCHAR) FROM Parc_Proc WHERE Empresa_proc = 32757"))
+    End Sub
 End Class
