@@ -1885,7 +1885,7 @@ Public Class GerUsuarios
                 objLogPermissaoInfo.UsrPerm_LogPerm = usr.UsrInfo.Login_usr
                 objLogPermissaoInfo.Atrib_LogPerm = objUsrProg.Atrib_up
                 objLogPermissaoInfo.Prog_LogPerm = objUsrProg.Prog_up
-                objLogPermissaoInfo.UsrCad_LogPerm = usr.UsrInfo.Login_usr
+                objLogPermissaoInfo.UsrCad_LogPerm = usr.UsrInfo.UsrAlt_Usr
                 objLogPermissaoInfo.DataCad_LogPerm = DateTime.Now
                 InserirLogPermissao(objLogPermissaoInfo)
 

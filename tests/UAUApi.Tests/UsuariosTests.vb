@@ -358,4 +358,18 @@ Public Class UsuariosTests
         Assert.Contains("vinculado aos seguintes programas de permissão não cadastrados: PRG31911", resposta.Value(Of String)("Mensagem"))
         Assert.Equal("PRG31910", CStr(api.Executar("SELECT Prog_up FROM UsrProg WHERE User_up = 'U31910'")))
     End Sub
+
+    ''' <summary>Rights copied from another user are logged as given by the one who changes the user, not by the user itself.</summary>
+    <Fact>
+    Public Sub CopiaDePermissoesRegistraQuemAlterou()
+        api.Executar("INSERT INTO Usuarios (Login_usr, Nome_usr, Status_usr) VALUES ('U50020', 'Destino', 0), ('U50021', 'Origem', 0)")
+        api.Executar("INSERT INTO Programas (Cod_prg, Tit_prg, AtInat_prg) VALUES ('P50020', 'Programa 50020', 0)")
+        api.Executar("INSERT INTO UsrProg (User_up, Prog_up, Atrib_up) VALUES ('U50021', 'P50020', 2)")
+        Dim corpo = JsonConvert.SerializeObject(New With {.usr = New With {.LoginUsrOrigem = "U50021", .CopiaPermissaoUsuario = True,
+            .UsrInfo = New With {.Login_usr = "U50020", .Nome_usr = "Destino", .Status_usr = 0, .Anexos_usr = 0, .CodPes_usr = 0, .RepresentaGrupo_usr = 0,
+                .UsrAlt_Usr = "ADM50020", .DataCad_usr = "2024-01-01", .DataAlt_usr = "2024-01-01", .DataloginUau_usr = "2024-01-01"}}})
+
+        Assert.True(JObject.Parse(api.Postar("Usuarios/CopiarPerfilDeOutroUsuario", corpo)).Value(Of Boolean)("Sucesso"))
+        Assert.Equal("ADM50020", api.Executar("SELECT UsrCad_LogPerm FROM LogPermissao WHERE UsrPerm_LogPerm = 'U50020' AND Prog_LogPerm = 'P50020'"))
+    End Sub
 End Class
