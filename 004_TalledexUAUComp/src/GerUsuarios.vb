@@ -1201,7 +1201,7 @@ Public Class GerUsuarios
     ''' Check order: another representative in the group (only when a group is set and the flag is
     ''' marked); a login with no row yet ends here with Sucesso True; an unchanged flag ends here;
     ''' then pending items, open attendances (only when marking) and commission hierarchy. Each
-    ''' check returns its own result as soon as it reports Sucesso True.
+    ''' check returns its own result, as a refusal (Sucesso False), as soon as it reports Sucesso True.
     ''' </summary>
     Private Function PermitirAlterarRepGrupo(login As String, marcouRepresentaGurpo As Boolean, codGrupo As String) As Usuario.ResultadoExecucaoUsuario
         Dim objUsuario As Usuarios
@@ -1211,6 +1211,7 @@ Public Class GerUsuarios
             If codGrupo <> "" And marcouRepresentaGurpo Then
                 objResultado = ConsultaRepresentaGrupo(login, codGrupo, marcouRepresentaGurpo)
                 If objResultado.Sucesso Then
+                    objResultado.Sucesso = False
                     Return objResultado
                 End If
             End If
@@ -1231,18 +1232,21 @@ Public Class GerUsuarios
 
             objResultado = ConsultaPendenciaUsuario(login)
             If objResultado.Sucesso Then
+                objResultado.Sucesso = False
                 Return objResultado
             End If
 
             If marcouRepresentaGurpo Then
                 objResultado = ConsultaAtendimentoUsuarioStausAberto(login)
                 If objResultado.Sucesso Then
+                    objResultado.Sucesso = False
                     Return objResultado
                 End If
             End If
 
             objResultado = ConsultaHierarquiaUsuario(login)
             If objResultado.Sucesso Then
+                objResultado.Sucesso = False
                 Return objResultado
             End If
 

@@ -372,4 +372,16 @@ Public Class UsuariosTests
         Assert.True(JObject.Parse(api.Postar("Usuarios/CopiarPerfilDeOutroUsuario", corpo)).Value(Of Boolean)("Sucesso"))
         Assert.Equal("ADM50020", api.Executar("SELECT UsrCad_LogPerm FROM LogPermissao WHERE UsrPerm_LogPerm = 'U50020' AND Prog_LogPerm = 'P50020'"))
     End Sub
+
+    ''' <summary>A user with an open pendency is not made its group's representative: the refusal tells why, and the user stays as it was.</summary>
+    <Fact>
+    Public Sub UsuarioComPendenciaNaoViraRepresentanteDoGrupo()
+        api.Executar("INSERT INTO Usuarios (Login_usr, Nome_usr, Email_usr, Status_usr, Grupo_usr, RepresentaGrupo_usr) VALUES ('U50030', 'Ana', 'a@x.com.br', 0, 'G5003', 0)")
+        api.Executar("INSERT INTO Pendencia (Num_pen, QdoL_pen, QuemR_Pen, Status_pen) VALUES (32753, '2024-01-01', 'U50030', 0)")
+        Dim corpo = "{""tipo_acao"":1,""usr"":{""EmailOriginal"":""a@x.com.br"",""UsrInfo"":{""Login_usr"":""U50030"",""Nome_usr"":""Ana"",""Email_usr"":""a@x.com.br"",""Status_usr"":0," &
+            """Anexos_usr"":0,""CodPes_usr"":0,""Grupo_usr"":""G5003"",""RepresentaGrupo_usr"":1,""DataCad_usr"":""2024-01-01"",""DataAlt_usr"":""2024-01-01"",""DataloginUau_usr"":""2024-01-01""}}}"
+
+        Assert.Contains("Há pendência para o usuário/representante do grupo", api.Postar("Usuarios/GravarUsuario", corpo))
+        Assert.Equal(0, CInt(api.Executar("SELECT RepresentaGrupo_usr FROM Usuarios WHERE Login_usr = 'U50030'")))
+    End Sub
 End Class
