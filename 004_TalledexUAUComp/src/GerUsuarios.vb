@@ -1209,7 +1209,7 @@ Public Class GerUsuarios
         Try
 
             If codGrupo <> "" And marcouRepresentaGurpo Then
-                objResultado = ConsultaRepresentaGrupo(login, codGrupo, marcouRepresentaGurpo)
+                objResultado = ConsultaRepresentaGrupo(login, codGrupo, If(marcouRepresentaGurpo, 1, 0))
                 If objResultado.Sucesso Then
                     objResultado.Sucesso = False
                     Return objResultado

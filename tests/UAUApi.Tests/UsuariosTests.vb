@@ -384,4 +384,15 @@ Public Class UsuariosTests
         Assert.Contains("Há pendência para o usuário/representante do grupo", api.Postar("Usuarios/GravarUsuario", corpo))
         Assert.Equal(0, CInt(api.Executar("SELECT RepresentaGrupo_usr FROM Usuarios WHERE Login_usr = 'U50030'")))
     End Sub
+
+    ''' <summary>A user of a group that has a representative is not made its representative too: the refusal names the one it has.</summary>
+    <Fact>
+    Public Sub SegundoRepresentanteDoGrupoRecusado()
+        api.Executar("INSERT INTO Usuarios (Login_usr, Nome_usr, Email_usr, Status_usr, Grupo_usr, RepresentaGrupo_usr) VALUES ('U50010', 'Ana', 'a@x.com.br', 0, 'G5001', 1), ('U50011', 'Beto', 'b@x.com.br', 0, 'G5001', 0)")
+        Dim corpo = "{""tipo_acao"":1,""usr"":{""EmailOriginal"":""b@x.com.br"",""UsrInfo"":{""Login_usr"":""U50011"",""Nome_usr"":""Beto"",""Email_usr"":""b@x.com.br"",""Status_usr"":0," &
+            """Anexos_usr"":0,""CodPes_usr"":0,""Grupo_usr"":""G5001"",""RepresentaGrupo_usr"":1,""DataCad_usr"":""2024-01-01"",""DataAlt_usr"":""2024-01-01"",""DataloginUau_usr"":""2024-01-01""}}}"
+
+        Assert.Contains("O grupo G5001 já possui representante: U50010", api.Postar("Usuarios/GravarUsuario", corpo))
+        Assert.Equal(0, CInt(api.Executar("SELECT RepresentaGrupo_usr FROM Usuarios WHERE Login_usr = 'U50011'")))
+    End Sub
 End Class
