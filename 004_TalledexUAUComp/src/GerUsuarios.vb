@@ -1261,8 +1261,8 @@ Public Class GerUsuarios
     ''' <summary>
     ''' A login with no row, or an unchanged flag, ends with Sucesso True. Otherwise the checks run
     ''' in this order: pending items, the one-department rule when marking, the department query,
-    ''' open attendances, then commission hierarchy. Each returns its result as soon as it reports
-    ''' Sucesso True.
+    ''' open attendances, then commission hierarchy. Each returns its result, as a refusal (Sucesso
+    ''' False), as soon as it reports Sucesso True.
     ''' </summary>
     Private Function PermitirAlterarRepDepartamento(login As String, marcouRepresentaDepartamento As Boolean, departamento As String) As Usuario.ResultadoExecucaoUsuario
         Dim objUsuario As Usuarios
@@ -1284,29 +1284,33 @@ Public Class GerUsuarios
 
             objResultado = ConsultaPendenciaUsuario(login)
             If objResultado.Sucesso Then
+                objResultado.Sucesso = False
                 Return objResultado
             End If
 
             ' Marking requires exactly one lotação, so zero departments and two departments both
             ' produce the message. Example: a user lotado in D1 and D2 gives a count of 2.
             If marcouRepresentaDepartamento AndAlso ConsultaQtdDeptoUsuario(login) <> 1 Then
-                objResultado.Sucesso = True
+                objResultado.Sucesso = False
                 objResultado.AddMensagem("Para representar o departamento, o usuário deve estar lotado, obrigatoriamente, em apenas 1(um) departamento!")
                 Return objResultado
             End If
 
             objResultado = ConsultaRepresentanteDepartamento(login, departamento, marcouRepresentaDepartamento)
             If objResultado.Sucesso Then
+                objResultado.Sucesso = False
                 Return objResultado
             End If
 
             objResultado = ConsultaAtendimentoUsuarioStausAberto(login)
             If objResultado.Sucesso Then
+                objResultado.Sucesso = False
                 Return objResultado
             End If
 
             objResultado = ConsultaHierarquiaUsuario(login)
             If objResultado.Sucesso Then
+                objResultado.Sucesso = False
                 Return objResultado
             End If
 

@@ -395,4 +395,16 @@ Public Class UsuariosTests
         Assert.Contains("O grupo G5001 já possui representante: U50010", api.Postar("Usuarios/GravarUsuario", corpo))
         Assert.Equal(0, CInt(api.Executar("SELECT RepresentaGrupo_usr FROM Usuarios WHERE Login_usr = 'U50011'")))
     End Sub
+
+    ''' <summary>A user placed in two departments is not made a department's representative: the refusal tells why, and the user stays as it was.</summary>
+    <Fact>
+    Public Sub UsuarioEmDoisDepartamentosNaoViraRepresentante()
+        api.Executar("INSERT INTO Usuarios (Login_usr, Nome_usr, Email_usr, Status_usr, RepresentaGrupo_usr, RepresentaDepartamento_usr) VALUES ('U50040', 'Ana', 'a@x.com.br', 0, 0, 0)")
+        api.Executar("INSERT INTO UsrLot (User_ul, Depto_ul, Cargo_ul) VALUES ('U50040', 'D5004', 'C5004'), ('U50040', 'D5005', 'C5004')")
+        Dim corpo = "{""tipo_acao"":1,""usr"":{""EmailOriginal"":""a@x.com.br"",""Departamento"":""D5004"",""UsrInfo"":{""Login_usr"":""U50040"",""Nome_usr"":""Ana"",""Email_usr"":""a@x.com.br"",""Status_usr"":0," &
+            """Anexos_usr"":0,""CodPes_usr"":0,""RepresentaGrupo_usr"":0,""RepresentaDepartamento_usr"":true,""DataCad_usr"":""2024-01-01"",""DataAlt_usr"":""2024-01-01"",""DataloginUau_usr"":""2024-01-01""}}}"
+
+        Assert.Contains("Para representar o departamento, o usuário deve estar lotado, obrigatoriamente, em apenas 1(um) departamento!", api.Postar("Usuarios/GravarUsuario", corpo))
+        Assert.Equal(0, CInt(api.Executar("SELECT RepresentaDepartamento_usr FROM Usuarios WHERE Login_usr = 'U50040'")))
+    End Sub
 End Class
