@@ -271,9 +271,9 @@ Partial Public Class GerPessoas
 
             If Not (InfoPessoa.IsColumnNull("Login_pes")) Then
 
-                ' Only logins shorter than 15 characters are checked against UAU Web access here.
-                ' The 9 to 15 length rule is enforced separately further down.
-                If (InfoPessoa.Login_pes.Length < 15) Then
+                ' Logins of up to 15 characters, the longest the 9 to 15 length rule further down
+                ' allows, are checked against UAU Web access here.
+                If (InfoPessoa.Login_pes.Length <= 15) Then
 
                     ResultadoGravacao = uauUsuarios.ValidaLoginAcessoUauWeb(InfoPessoa.Login_pes, InfoPessoa.Cod_pes, GerUsuarioUAUWeb.EnumLocalChamada.UAU_WEB)
 

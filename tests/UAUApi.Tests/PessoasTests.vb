@@ -438,4 +438,17 @@ Public Class PessoasTests
         Assert.Contains("A conta informada já é padrão.", padrao(31960, 9931, "3196-0"))
         Assert.Equal("3196-0 1", CStr(api.Executar("SELECT Conta_pcb + ' ' + CAST(Padrao_pcb AS VARCHAR) FROM PesBanco WHERE Pes_pcb = 31960")))
     End Sub
+
+    ''' <summary>A portal login of 15 characters, the longest allowed, held by another person is refused to a new person, who is not saved.</summary>
+    <Fact>
+    Public Sub LoginDoPortalDe15CaracteresDeOutraPessoaERecusado()
+        api.Executar("INSERT INTO Usuarios (Login_usr, Nome_usr) VALUES ('U50090', 'Cadastro 50090')")
+        api.Executar("INSERT INTO Pessoas (Cod_pes, Nome_pes, Tipo_pes, Login_pes) VALUES (50090, 'Ivo 50090', 0, 'portal500900000')")
+        Dim texto = api.Postar("Pessoas/GravarPessoa", "{""info_pes"":{""cod_pes"":0,""nome_pes"":""Iara 50091"",""tipo_pes"":0,""cpf_pes"":""50050050133"",""status_pes"":1," &
+            """login_pes"":""portal500900000"",""senha_pes"":""123456"",""dtcad_pes"":""2024-01-10"",""usrcad_pes"":""U50090"",""atinat_pes"":0,""cadastradoprefeituragyn_pes"":false,""habilitadoriscosacado_pes"":false}," &
+            """info_pesfis"":{""cod_pf"":0,""sexo_pf"":1,""estciv_pf"":0}}")
+
+        Assert.Contains("O Login informado está sendo utilizado por outra pessoa", texto)
+        Assert.Equal(0, CInt(api.Executar("SELECT COUNT(*) FROM Pessoas WHERE Nome_pes = 'Iara 50091'")))
+    End Sub
 End Class
