@@ -964,7 +964,7 @@ Public Class GerUsuarios
             objUsuarios.Query.Load(WhereParameter.Conj.AND_)
 
             ' True only when a row exists and UsarSeguranca_Usr is set.
-            If objUsuarios.RowCount > 0 And objUsuarios.UsarSeguranca_Usr = True Then
+            If objUsuarios.RowCount > 0 AndAlso objUsuarios.UsarSeguranca_Usr = True Then
                 Return True
             End If
 

@@ -407,4 +407,10 @@ Public Class UsuariosTests
         Assert.Contains("Para representar o departamento, o usuário deve estar lotado, obrigatoriamente, em apenas 1(um) departamento!", api.Postar("Usuarios/GravarUsuario", corpo))
         Assert.Equal(0, CInt(api.Executar("SELECT RepresentaDepartamento_usr FROM Usuarios WHERE Login_usr = 'U50040'")))
     End Sub
+
+    ''' <summary>A login no user has does not use the security module: the answer is false, not a server error.</summary>
+    <Fact>
+    Public Sub LoginSemUsuarioNaoUsaOModuloSeguranca()
+        Assert.Equal("false", api.Postar("Usuarios/VerificaPermissaoModuloSeguranca", "{""login"":""U50060""}"))
+    End Sub
 End Class
