@@ -1601,7 +1601,7 @@ Public Class GerUsuarios
 
 
             'Caso seja informado campo Pessoa não pode ficar vazio no caso de FK
-            If usr.UsrInfo.IsColumnNull(Usuarios.ColumnNames.CodPes_usr) Or usr.UsrInfo.CodPes_usr = 0 Then
+            If usr.UsrInfo.IsColumnNull(Usuarios.ColumnNames.CodPes_usr) OrElse usr.UsrInfo.CodPes_usr = 0 Then
                 listAtributos.Add(Usuarios.Parameters.CodPes_usr, Global.System.DBNull.Value)
             Else
                 listAtributos.Add(Usuarios.Parameters.CodPes_usr, usr.UsrInfo.CodPes_usr)

@@ -413,4 +413,15 @@ Public Class UsuariosTests
     Public Sub LoginSemUsuarioNaoUsaOModuloSeguranca()
         Assert.Equal("false", api.Postar("Usuarios/VerificaPermissaoModuloSeguranca", "{""login"":""U50060""}"))
     End Sub
+
+    ''' <summary>A user changed without a person linked (no CodPes_usr sent) is saved with no person, not answered with a server error.</summary>
+    <Fact>
+    Public Sub UsuarioAlteradoSemPessoaVinculada()
+        api.Executar("INSERT INTO Usuarios (Login_usr, Nome_usr, Email_usr, Status_usr, RepresentaGrupo_usr) VALUES ('U50070', 'Ana', 'a@x.com.br', 0, 0)")
+        Dim corpo = "{""tipo_acao"":1,""usr"":{""EmailOriginal"":""a@x.com.br"",""UsrInfo"":{""Login_usr"":""U50070"",""Nome_usr"":""Ana Lima"",""Email_usr"":""a@x.com.br"",""Status_usr"":0," &
+            """RepresentaGrupo_usr"":0,""DataAlt_usr"":""2024-01-01""}}}"
+
+        Assert.True(JObject.Parse(api.Postar("Usuarios/GravarUsuario", corpo)).Value(Of Boolean)("Sucesso"))
+        Assert.Equal("Ana Lima", api.Executar("SELECT Nome_usr FROM Usuarios WHERE Login_usr = 'U50070' AND CodPes_usr IS NULL"))
+    End Sub
 End Class
