@@ -30,4 +30,12 @@ Public Class AlcadaTests
 
         Assert.Equal({100.0, 100.0, 0.0, 50.0, 0.0}, {validar(18, 150, "O3120"), validar(24, 1, ""), validar(1, 99999, ""), validar(22, 60, ""), validar(22, 40, "")})
     End Sub
+
+    ''' <summary>A type sent by its name in the request's enum is checked against the stored limit of that type (DescontoNormal, 18).</summary>
+    <Fact>
+    Public Sub TipoEnviadoPeloNomeUsaOLimiteDoMesmoTipo()
+        api.Executar("INSERT INTO Alcada (Empresa_alc, Login_alc, Tipo_alc, Valor_alc) VALUES (32759, 'U32759', 18, 250)")
+        Dim resposta = api.Postar("Alcada/ValidaValorDesconto", "{""i_empresa"":32759,""slogin_usr"":""U32759"",""tp_alcada"":""DescontoNormal"",""dvlr_informado"":300,""sObra"":""""}")
+        Assert.Equal(250.0, CDbl(resposta))
+    End Sub
 End Class

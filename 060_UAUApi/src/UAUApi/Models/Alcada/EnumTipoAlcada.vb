@@ -1,10 +1,10 @@
 Namespace UAUApi.Models.Alcada
     ''' <summary>
-    ''' Values run 0 through 23 by position. Only the first is explicit, so reordering or inserting
-    ''' members renumbers every later one.
+    ''' Values run 1 through 24 by position, the codes of GerAlcada.EnumTipoAlcada and of Tipo_alc.
+    ''' Only the first is explicit, so reordering or inserting members renumbers every later one.
     ''' </summary>
     Public Enum EnumTipoAlcada
-        SolicitacaoPagamento = 0                    ' - Solicitação de Pagamento
+        SolicitacaoPagamento = 1                    ' - Solicitação de Pagamento
         Transporte                                  ' - Solicitação de Transporte
         AprovacaoSimulacao                          ' - Aprovação de Simulação
         FolhaPagamento                              ' - Movimentos Provisórios de Folha de Pagamento
@@ -27,7 +27,7 @@ Namespace UAUApi.Models.Alcada
         PgtoComissao                                ' - Pagamento decorrente de Fatura de Comissão.
         DescontoEmRecebimentoDeParcelas             ' - Desconto em recebimento de parcelas.
         ''' <summary>
-        ''' RequisicaoDeCompra is 22, the highest specific type.
+        ''' RequisicaoDeCompra is 23, the highest specific type.
         ''' </summary>
         RequisicaoDeCompra                          ' - Requisição de Compra.
         Todos
