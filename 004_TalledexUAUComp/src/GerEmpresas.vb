@@ -403,7 +403,7 @@ Public Class GerEmpresas
                     .Where.Codigo_emp.Value = 0
                     Using obrUsr As New ObrUsr
                         obrUsr.Where.Usr_uo.Value = loginUsuario
-                        .Query.AddWhereParemeter(obrUsr.Where.Emp_uo)
+                        .Query.AddWhereParemeter(obrUsr.Where.Usr_uo)
                     End Using
 
 

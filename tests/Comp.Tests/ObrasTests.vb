@@ -144,4 +144,15 @@ Public Class ObrasTests
         End Using
         Assert.Equal({"S31140", "S31141"}, restantes.Rows.Cast(Of DataRow)().Select(Function(r) CStr(r(0))).OrderBy(Function(c) c))
     End Sub
+
+    ''' <summary>GerEmpresas.ConsultarEmpresasDoUsuario: the companies of the user's works, not another user's.</summary>
+    <Fact>
+    Public Sub EmpresasDoUsuarioSaoAsDasObrasDele()
+        _banco.Executar("INSERT INTO Empresas (Codigo_emp, Desc_emp) VALUES (32760, 'E32760'), (32761, 'E32761');
+                         INSERT INTO ObrUsr (Usr_uo, Obr_uo, Emp_uo) VALUES ('U32760', 'O3276', 32760), ('U32761', 'O3276', 32761)")
+        Using empresas As New Talledex.UAU.Comp.GerEmpresas
+            Dim lidas = empresas.ConsultarEmpresasDoUsuario("U32760")
+            Assert.Equal({"32760"}, lidas.GetDataSet().Tables(0).Rows.Cast(Of DataRow)().Select(Function(r) CStr(r("Codigo_emp"))))
+        End Using
+    End Sub
 End Class
