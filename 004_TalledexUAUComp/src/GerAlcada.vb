@@ -786,7 +786,7 @@ Public Class GerAlcada
         Try
             oResultado.Sucesso = False
 
-            oRepositorio = Me.ConsultarHistoricoAlcadaPorChave(oInfoHistAlcada.NumAlc_halc, oInfoHistAlcada.Num_halc)
+            oRepositorio = Me.ConsultarHistoricoAlcadaPorChave(oInfoHistAlcada.Num_halc, oInfoHistAlcada.NumAlc_halc)
 
             If oRepositorio.RowCount > 0 Then
                 oRepositorio.Alter(oInfoHistAlcada)

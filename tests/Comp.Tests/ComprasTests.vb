@@ -22,4 +22,18 @@ Public Class ComprasTests
         Assert.Equal(30D, Convert.ToDecimal(linha("Preco")))
         Assert.Equal(Date.Today.AddDays(-5), CDate(linha("Data")))
     End Sub
+
+    ''' <summary>GerAlcada.GravarHistoricoAlcada: a history entry saved again under its own key (limit 60001, entry 60002) is altered in place.</summary>
+    <Fact>
+    Public Sub HistoricoDeAlcadaGravadoDeNovoEAlterado()
+        _banco.Executar("SET IDENTITY_INSERT HistAlcada ON; INSERT INTO HistAlcada (NumAlc_halc, Num_halc, Empresa_halc, Login_halc, Tipo_halc, Valor_halc) VALUES (60001, 60002, 32761, 'U60001', 18, 100); SET IDENTITY_INSERT HistAlcada OFF")
+        Using alcada As New Talledex.UAU.Comp.GerAlcada
+            alcada.GravarHistoricoAlcada(New Talledex.UAU.Repositorio.HistAlcadaInfo With {.NumAlc_halc = 60001, .Num_halc = 60002, .Empresa_halc = 32761, .Login_halc = "U60001", .Tipo_halc = 18, .Valor_halc = 300, .UsrAlt_halc = "U60001", .DtAlt_halc = Date.Today})
+        End Using
+        Dim linhas As New DataTable
+        Using adaptador As New SqlClient.SqlDataAdapter("SELECT Num_halc, Valor_halc FROM HistAlcada WHERE Empresa_halc = 32761", _banco.Conexao)
+            adaptador.Fill(linhas)
+        End Using
+        Assert.Equal({"60002 300"}, linhas.Rows.Cast(Of DataRow)().Select(Function(r) $"{r(0)} {Convert.ToDecimal(r(1)):0}"))
+    End Sub
 End Class
