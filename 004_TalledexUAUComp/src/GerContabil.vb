@@ -630,6 +630,8 @@ Public Class GerContabil
 
             consultaMascaras.Query.AddWhereParemeter(parametro)
 
+            AddGroupByEOrderByMascara(consultaMascaras)
+
             consultaMascaras.Query.Load("AND")
 
             Return consultaMascaras

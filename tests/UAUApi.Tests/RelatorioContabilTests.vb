@@ -140,4 +140,17 @@ Public Class RelatorioContabilTests
 
         Assert.Equal({"1 0 -40", "1.1 0 -40"}, contas.Select(Function(c) $"{c("Conta")} {CDec(c("SaldoAnterior"))} {CDec(c("SaldoSocietarioAnterior"))}"))
     End Sub
+
+    ''' <summary>The masks of some companies come once each, also when the user works in two works of the company.</summary>
+    <Fact>
+    Public Sub MascaraPorEmpresaUmaVezComDuasObras()
+        api.Executar("INSERT INTO Empresas (Codigo_emp, Desc_emp) VALUES (32765, 'Contabil 32765')")
+        api.Executar("INSERT INTO MascaraPlcEmp (Num_msc, Ano_msc, Descr_msc) VALUES (32765, 2024, 'Da 32765')")
+        api.Executar("INSERT INTO MascaraGeralEmpresa (Empresa_mge, Ano_mge, NumMsc_mge) VALUES (32765, 2024, 32765)")
+        api.Executar("INSERT INTO ObrUsr (Usr_uo, Obr_uo, Emp_uo) VALUES ('U32765', 'A7000', 32765), ('U32765', 'B7000', 32765)")
+
+        Dim mascaras = Linhas(api.Postar("RelatorioContabil/ConsultarMascaraPorEmpresa", "{""ano_fiscal"":2024,""usuario"":""U32765"",""empresas"":""32765""}"))
+
+        Assert.Equal({32765}, mascaras.Select(Function(m) CInt(m("Num_msc"))))
+    End Sub
 End Class
