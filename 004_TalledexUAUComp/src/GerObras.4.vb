@@ -282,6 +282,7 @@ Partial Public Class GerObras
                 .Query.AddResultColumn("Dtfim_obr")
                 .Query.AddResultColumn("TipoObra_obr")
                 .Query.AddResultColumn("EnderEntr_obr")
+                .Query.AddResultColumn("CEI_obr")
                 .Query.AddResultColumn("DataCad_obr")
                 .Query.AddResultColumn("DataAlt_obr")
                 .Query.AddResultColumn("UsrCad_obr")

@@ -61,4 +61,14 @@ Public Class ObrasTests
     Public Sub ObraInexistenteSemMesesAbertos()
         Assert.Empty(JArray.Parse(api.Postar("Obras/ObterMesesAbertosPorEmpresaObra", "{""empresaObra"":""31200|OX312""}")))
     End Sub
+
+    ''' <summary>An active work is answered with its CEI.</summary>
+    <Fact>
+    Public Sub ObraAtivaComSeuCEI()
+        api.Executar("INSERT INTO Empresas (Codigo_emp, Desc_emp) VALUES (32766, 'Obras 32766')")
+        api.Executar("INSERT INTO Obras (Empresa_obr, Cod_obr, Descr_obr, AtInat_obr, CEI_obr) VALUES (32766, 'C7000', 'Com CEI', 0, '510012345678')")
+
+        Dim obras = JArray.Parse(api.Postar("Obras/ObterObrasAtivas", "{}")).Where(Function(o) CInt(o("Empresa_obr")) = 32766)
+        Assert.Equal({"C7000 510012345678"}, obras.Select(Function(o) CStr(o("Cod_obr")) & " " & CStr(o("CEI_obr"))))
+    End Sub
 End Class
