@@ -26,6 +26,7 @@ Public Class ImportarAlocacaoMaoDeObra
         Dim InfoCapEmp As New Repositorio.CapRhEmpresaInfo
 
         Try
+            res.Continua = True
             itemAlocacao = item
 
             ' ImportaExcel turns an unreadable MesFolha into Date.MinValue, so that is rejected

@@ -83,4 +83,22 @@ Public Class FolhaTests
                      "31210 Obra para alocação informada AX3 não encontrada.", "31211 Obra para alocação informada AX3 não encontrada."}, recusas.Select(Function(r) $"{r("Matricula")} {String.Join("|", r("Motivo"))}"))
         Assert.Equal(0, CInt(api.Executar("SELECT COUNT(*) FROM CapRhAlocacao WHERE NumCapRh_CapRhAloc IN (31210, 31211)")))
     End Sub
+
+    ''' <summary>A labour allocation to a work the user has no access to is refused with the reason, and nothing is written.</summary>
+    <Fact>
+    Public Sub AlocacaoEmObraSemAcessoDoUsuarioRecusada()
+        api.Permitir("FLALOCACAOMAODEOBRA")
+        api.Executar("INSERT INTO Empresas (Codigo_emp, Desc_emp, CGC_emp) VALUES (32767, 'Folha 32767', '32767000100')")
+        api.Executar("INSERT INTO Obras (Empresa_obr, Cod_obr, Descr_obr) VALUES (32767, 'AL7', 'Sede'), (32767, 'AM7', 'Canteiro')")
+        api.Executar("INSERT INTO ObrUsr (Emp_uo, Obr_uo, Usr_uo) VALUES (32767, 'AL7', '')")
+        api.Executar("INSERT INTO CapacitacaoRH (Num_CapRH, CodPes_CapRH, Empresa_CapRH, Obra_CapRH, MatFunc_CapRH, DtAdimissao_CapRH) VALUES (70000, 70000, 32767, 'AL7', '70000', '2020-01-01')")
+        api.Executar("INSERT INTO EmpRH (Empresa_erh, DataUltMes_erh) VALUES (32767, '2024-04-01')")
+        api.Executar("INSERT INTO LotacaoTributaria (Num_LotTrib, EmpObr_LotTrib, CodObr_LotTrib, DataInicio_LotTrib) VALUES (32767, 32767, 'AM7', '2020-01-01')")
+
+        Dim recusas = JArray.Parse(api.Postar("Folha/GravarAlocacaoMaoObra", "{""ListaAlocacao"":[{""CodEmpresaLotacao"":32767,""Matricula"":""70000""," &
+            """MesFolha"":""2024-05-17"",""CodEmpresaAlocacao"":32767,""CodObraAlocacao"":""AM7"",""QtdeAlocada"":10}]}"))
+
+        Assert.Equal({"70000 O usuário  não tem acesso a empresa de rateio 32767 e obra de rateio AM7."}, recusas.Select(Function(r) $"{r("Matricula")} {String.Join("|", r("Motivo"))}"))
+        Assert.Equal(0, CInt(api.Executar("SELECT COUNT(*) FROM CapRhAlocacao WHERE NumCapRh_CapRhAloc = 70000")))
+    End Sub
 End Class
