@@ -71,7 +71,7 @@ Public Class GerCapRhAlocacao
                 .Joins.Add("Pessoas", DAL.JoinParameter.enumJoinType.INNER)
                 .Joins("Pessoas").AddJoinCondition(.Joins("CapacitacaoRh"), _CapacitacaoRH.Parameters.CodPes_CapRH, WhereParameter.Operand.Igual).JoinColumn = "Cod_pes"
 
-                If infoCapRhAlocacao.Num_CapRhAloc > 0 Then
+                If infoCapRhAlocacao.Num_CapRhAloc > 0 AndAlso Not obraDiferente Then
                     .Where.Num_CapRhAloc.Operator = WhereParameter.Operand.Igual
                     .Where.Num_CapRhAloc.Value = infoCapRhAlocacao.Num_CapRhAloc
                 End If

@@ -88,11 +88,10 @@ Public Class FolhaTests
     <Fact>
     Public Sub AlocacaoEmObraSemAcessoDoUsuarioRecusada()
         api.Permitir("FLALOCACAOMAODEOBRA")
-        api.Executar("INSERT INTO Empresas (Codigo_emp, Desc_emp, CGC_emp) VALUES (32767, 'Folha 32767', '32767000100')")
+        Empresa32767()
         api.Executar("INSERT INTO Obras (Empresa_obr, Cod_obr, Descr_obr) VALUES (32767, 'AL7', 'Sede'), (32767, 'AM7', 'Canteiro')")
         api.Executar("INSERT INTO ObrUsr (Emp_uo, Obr_uo, Usr_uo) VALUES (32767, 'AL7', '')")
         api.Executar("INSERT INTO CapacitacaoRH (Num_CapRH, CodPes_CapRH, Empresa_CapRH, Obra_CapRH, MatFunc_CapRH, DtAdimissao_CapRH) VALUES (70000, 70000, 32767, 'AL7', '70000', '2020-01-01')")
-        api.Executar("INSERT INTO EmpRH (Empresa_erh, DataUltMes_erh) VALUES (32767, '2024-04-01')")
         api.Executar("INSERT INTO LotacaoTributaria (Num_LotTrib, EmpObr_LotTrib, CodObr_LotTrib, DataInicio_LotTrib) VALUES (32767, 32767, 'AM7', '2020-01-01')")
 
         Dim recusas = JArray.Parse(api.Postar("Folha/GravarAlocacaoMaoObra", "{""ListaAlocacao"":[{""CodEmpresaLotacao"":32767,""Matricula"":""70000""," &
@@ -100,5 +99,30 @@ Public Class FolhaTests
 
         Assert.Equal({"70000 O usuário  não tem acesso a empresa de rateio 32767 e obra de rateio AM7."}, recusas.Select(Function(r) $"{r("Matricula")} {String.Join("|", r("Motivo"))}"))
         Assert.Equal(0, CInt(api.Executar("SELECT COUNT(*) FROM CapRhAlocacao WHERE NumCapRh_CapRhAloc = 70000")))
+    End Sub
+
+    Private Sub Empresa32767()
+        If CInt(api.Executar("SELECT COUNT(*) FROM Empresas WHERE Codigo_emp = 32767")) > 0 Then Return
+        api.Executar("INSERT INTO Empresas (Codigo_emp, Desc_emp, CGC_emp) VALUES (32767, 'Folha 32767', '32767000100')")
+        api.Executar("INSERT INTO EmpRH (Empresa_erh, DataUltMes_erh) VALUES (32767, '2024-04-01')")
+    End Sub
+
+    ''' <summary>An allocation changed to more days than the month leaves beside the employee's allocation to another work is refused.</summary>
+    <Fact>
+    Public Sub AlocacaoAlteradaContaAsDasOutrasObras()
+        api.Permitir("FLALOCACAOMAODEOBRA")
+        Empresa32767()
+        api.Executar("INSERT INTO Obras (Empresa_obr, Cod_obr, Descr_obr) VALUES (32767, 'AN7', 'Sede'), (32767, 'AO7', 'Canteiro')")
+        api.Executar("INSERT INTO ObrUsr (Emp_uo, Obr_uo, Usr_uo) VALUES (32767, 'AN7', ''), (32767, 'AO7', '')")
+        api.Executar("INSERT INTO Pessoas (Cod_pes, Nome_pes) VALUES (70001, 'Operario 70001')")
+        api.Executar("INSERT INTO CapacitacaoRH (Num_CapRH, CodPes_CapRH, Empresa_CapRH, Obra_CapRH, MatFunc_CapRH, DtAdimissao_CapRH) VALUES (70001, 70001, 32767, 'AN7', '70001', '2020-01-01')")
+        api.Executar("INSERT INTO LotacaoTributaria (Num_LotTrib, EmpObr_LotTrib, CodObr_LotTrib, DataInicio_LotTrib) VALUES (32766, 32767, 'AO7', '2020-01-01')")
+        api.Executar("INSERT INTO CapRhAlocacao (Empresa_CapRhAloc, Obra_CapRhAloc, NumCapRh_CapRhAloc, Qtde_CapRhAloc, DataFolha_CapRhAloc) VALUES (32767, 'AN7', 70001, 20, '2024-05-01'), (32767, 'AO7', 70001, 10, '2024-05-01')")
+
+        Dim recusas = JArray.Parse(api.Postar("Folha/GravarAlocacaoMaoObra", "{""ListaAlocacao"":[{""CodEmpresaLotacao"":32767,""Matricula"":""70001""," &
+            """MesFolha"":""2024-05-17"",""CodEmpresaAlocacao"":32767,""CodObraAlocacao"":""AO7"",""QtdeAlocada"":15}]}"))
+
+        Assert.Equal({"Dias alocados maior que a quantidade de dias no mês. Dias não trabalhados: 0. Dias já alocados: 20"}, recusas.Select(Function(r) String.Join("|", r("Motivo"))))
+        Assert.Equal(10, CInt(api.Executar("SELECT Qtde_CapRhAloc FROM CapRhAlocacao WHERE NumCapRh_CapRhAloc = 70001 AND Obra_CapRhAloc = 'AO7'")))
     End Sub
 End Class
