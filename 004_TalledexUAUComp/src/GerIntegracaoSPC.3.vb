@@ -48,9 +48,9 @@ Partial Public Class GerIntegracaoSPC
                 dtoSpcboaVista.CodAcesso = codigoAcessoSPC
                 dtoSpcboaVista.Senha = senhaSPC
                 dtoSpcboaVista.CodOcorrencia = codigoOcorrencia
-            End If
 
-            resultado = EnviarParcelaSPC(acao, usuarioLogado, parcelaTitular, dtoSpcboaVista, codigoOcorrencia, tipoOcorrencia, codigoCategoria, 0)
+                resultado = EnviarParcelaSPC(acao, usuarioLogado, parcelaTitular, dtoSpcboaVista, codigoOcorrencia, tipoOcorrencia, codigoCategoria, 0)
+            End If
 
             resultadoEnvio.AddMensagem(resultado.Mensagem)
             ' One failed instalment makes the whole batch unsuccessful, but the loop keeps going

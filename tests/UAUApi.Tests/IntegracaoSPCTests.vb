@@ -26,6 +26,16 @@ Public Class IntegracaoSPCTests
         Assert.Contains("data de nascimento, endereço", JObject.Parse(texto).Value(Of String)("Mensagem"))
     End Sub
 
+    ''' <summary>An installment whose company no SPC Boa Vista configuration holds is refused with that reason.</summary>
+    <Fact>
+    Public Sub RemessaSPCRecusaEmpresaSemConfiguracao()
+        Dim texto = api.Postar("IntegracaoSPC/EnviarRemessaSPC", "{""acao"":""I"",""usuario_logado"":""API"",""listaparcelastitular_selecionadas"":[" &
+            "{""Empresa"":32750,""Obra"":""S4510"",""NumVen"":45100,""TipoPar"":""P"",""numParc"":1,""NumParcGer"":1,""ValParc"":1000,""CodPes"":45100,""DataVenc"":""2024-01-10""}]}")
+
+        Assert.False(JObject.Parse(texto).Value(Of Boolean)("Sucesso"))
+        Assert.Contains("não está vinculada a uma configuração", JObject.Parse(texto).Value(Of String)("Mensagem"))
+    End Sub
+
     ''' <summary>
     ''' An SPC record is deleted for a user with the right to delete in CRSPC, and kept (false) for one without; the sale
     ''' counts as sent to SPC while the record is there.
