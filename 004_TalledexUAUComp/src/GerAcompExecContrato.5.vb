@@ -27,8 +27,8 @@ Partial Public Class GerAcompExecContrato
             Dim selAcompanhados =
                 GerarSqlParaConsultarDadosDoAcompanhamento(codAcomp, empresa, codContrato, item, sequencia, qtdeCasaDec, "", 0, "", "", "", "", 0, False)
 
-            If codContrato <> 0 Then
-                stbwhere = " And  Cod_aec = " & codContrato
+            If codAcomp <> 0 Then
+                stbwhere = " And  Cod_aec = " & codAcomp
             End If
 
             stbSql.Append("Select ROW_NUMBER() OVER (ORDER BY itemOrdem) indice, *  , " & vbNewLine)

@@ -60,7 +60,7 @@ Public Class AcompContratosTests
         Dim abertos = tabela("ConsultarAcompanhamentoDeExecucaoDeContrato", "{""empresa"":14000,""cod_contratos"":""14000"",""status"":""0"",""data_inicio"":"""",""data_fim"":"""",""status_fvs"":0}", 0).Single()
         Assert.Equal("2 300", $"{abertos("Cod_aec")} {CDbl(abertos("ValorTotal"))}")
         Dim dados = tabela("ConsultarDadosDoAcompanhamentoDeExecucaoDeContrato", "{""cod_acomp"":2,""empresa"":14000,""cod_contrato"":14000,""item"":1,""sequencia"":"""",""qtdecasa_dec"":2}", 0).Single()
-        Assert.Equal("100 6", $"{CDbl(dados("Qtde"))} {CDbl(dados("Qtde_AcMed"))}")
+        Assert.Equal("100 6 6", $"{CDbl(dados("Qtde"))} {CDbl(dados("Qtde_AcMed"))} {dados("TotAcompanhado")}")
         Assert.Equal("2", String.Join("|", tabela("ConsultarAcompExecContratoProntoParaMedicao", "{""empresa"":14000,""cod_contratos"":""14000"",""data_inicio"":""2024-01-01"",""data_fim"":""2024-12-31"",""status_fvs"":0}", 0).Select(Function(l) CStr(l("Cod_aec")))))
         Dim coletor = "{""codigo_emp"":14000,""cod_obr"":""AC14"",""cod_cont"":14000,""trazer_ac"":true,""usr_login"":""""}"
         Assert.Equal("1 S14 100", String.Join("|", tabela("ImportarDadosAC", coletor, 3).Select(Function(l) $"{l("Item_itens")} {l("Serv_itens")} {CDbl(l("Qtde_itens"))}")))
