@@ -46,6 +46,26 @@ Public Class BoletoServicesTests
     End Sub
 
     ''' <summary>
+    ''' The early-payment lines of a slip's message take the sale's last readjusted installment (ContasReceberCalc)
+    ''' when none of the slip's installments comes after it.
+    ''' </summary>
+    <Fact>
+    Public Sub MensagemDoBoletoDaAUltimaParcelaReajustada()
+        api.Executar("INSERT INTO Empresas (Codigo_emp, Desc_emp) VALUES (32751, 'Emp 32751')")
+        api.Executar("INSERT INTO Obras (Empresa_obr, Cod_obr, Descr_obr) VALUES (32751, 'M4540', 'Obra M4540')")
+        api.Executar("INSERT INTO Pessoas (Cod_pes, Nome_pes) VALUES (45400, 'Ana')")
+        api.Executar("INSERT INTO Bancos (Numero_banco, Nome_banco) VALUES (32751, 'Banco 32751')")
+        api.Executar("INSERT INTO Parcelas (Tipo_par, Descricao_par) VALUES ('Q45', 'Parcela')")
+        api.Executar("INSERT INTO Boleto (SeuNum_Bol, Banco_Bol, ClienteVen_Bol, Empresa_bol) VALUES (45400, 32751, 45400, 32751)")
+        api.Executar("INSERT INTO RecebAuto (SeuNum_Rea, Banco_Rea, NumParcPrc_Rea, TipoPrc_Rea, NumParcGerPrc_Rea, Empresa_rea, ObraPrc_Rea, NumVendPrc_Rea, ValorPar_Rea) VALUES (45400, 32751, 3, 'Q45', 1, 32751, 'M4540', 45400, 100)")
+        api.Executar("INSERT INTO ContasReceber (NumParc_Prc, Tipo_Prc, NumParcGer_Prc, Empresa_prc, Obra_Prc, NumVend_prc, Data_Prc, TotParcGrupo_prc) VALUES (3, 'Q45', 1, 32751, 'M4540', 45400, '2024-02-10', 12)")
+        api.Executar("INSERT INTO ContasReceberCalc (Empresa_crc, Obra_crc, NumVend_crc, NumParc_crc, Tipo_crc, NumParcGer_crc, DataCalc_crc, ValParcela_crc, ValParcelaAntec_crc) VALUES (32751, 'M4540', 45400, 3, 'Q45', 1, '2024-02-01', 500, 450)")
+
+        Assert.Equal("""ULTIMA 500,00""", api.Postar("BoletoServices/ObterMensagemDoBoleto",
+            "{""seu_numero"":45400,""cod_banco"":32751,""cod_empresa"":32751,""carteira"":""17"",""instrucao"":""[Início Mensagem de Antecipação]Ultima [Valor da última parcela da venda][Fim Mensagem de Antecipação]""}"))
+    End Sub
+
+    ''' <summary>
     ''' A booklet of one slip, in both layouts (three slips a page upright, two a page across): a PDF that holds the
     ''' captions of the booklet's slip.
     ''' </summary>

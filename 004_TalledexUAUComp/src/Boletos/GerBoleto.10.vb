@@ -328,11 +328,11 @@ Partial Public Class GerBoleto
                 End If
 
                 If dscDemonstrativos.RecordCount > 0 Then
-                    ' The last readjusted installment is read by column position (index 4) here
-                    ' and by name below, so that query's column order must stay fixed. If any
-                    ' installment on the slip has a NumParcGer above that value, the early-payment
-                    ' fields stay empty.
-                    If listaVendas.ListaVendasDoBoleto.Exists(Function(x) x.numParcGer > dscDemonstrativos.Fields(4).Value) Then
+                    ' The last readjusted installment's NumParcGer_crc is read by column position
+                    ' (index 1) here and the values by name below, so that query's column order
+                    ' must stay fixed. If any installment on the slip has a NumParcGer above that
+                    ' value, the early-payment fields stay empty.
+                    If listaVendas.ListaVendasDoBoleto.Exists(Function(x) x.numParcGer > dscDemonstrativos.Fields(1).Value) Then
                         mensagem.valorAntecipadoUltimaParc &= ""
                         mensagem.valorUltimaParcela &= ""
                         mensagem.valorDescontoUltimaParc &= ""
