@@ -324,7 +324,8 @@ Public Class GerDiarioEquipamento
             Dim oRet As New ResultadoExecucao
             Dim msg As String = String.Empty
             oRet.Sucesso = True
-            Dim infoDadosAnterior As UAU.Repositorio.DiarioEquipamentoInfo = ConsultarDadosPorCodigoESequencia(infoDados.NumPatEqu_DiaEqu, infoDados.NumSeq_DiaEqu - 1).GetInfoData
+            ' A new entry (sequence 0) follows the equipment's last one, as GerarProximoHodometroInicial reads it.
+            Dim infoDadosAnterior As UAU.Repositorio.DiarioEquipamentoInfo = ConsultarDadosPorCodigoESequencia(infoDados.NumPatEqu_DiaEqu, If(infoDados.NumSeq_DiaEqu = 0, GerarProximoCodigo(infoDados.NumPatEqu_DiaEqu), infoDados.NumSeq_DiaEqu) - 1).GetInfoData
             If Not infoDadosAnterior.IsColumnNull("HorimetroRetorno_DiaEqu") Then
                 ' The departure reading may not fall below the previous entry's arrival. For
                 ' example, previous arrival 12300 and departure 12250 is rejected. A previous

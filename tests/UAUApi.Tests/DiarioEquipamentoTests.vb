@@ -89,4 +89,19 @@ Public Class DiarioEquipamentoTests
 
         Assert.Equal({"true", "false"}, {valido("2024-03-01T17:00:00"), valido("2024-02-29T17:00:00")})
     End Sub
+
+    ''' <summary>A new entry may not leave below the arrival reading of the equipment's last entry (not its first).</summary>
+    <Fact>
+    Public Sub NovaSaidaAbaixoDaChegadaDaUltimaNaoEGravada()
+        api.Permitir("PTAPONTAMENTODIARIO")
+        Equipamento(66000, 32762, "DE660")
+        api.Executar("INSERT INTO DiarioEquipamento (NumPatEqu_DiaEqu, NumSeq_DiaEqu, DataSaida_DiaEqu, HorimetroSaida_DiaEqu, DataRetorno_DiaEqu, HorimetroRetorno_DiaEqu, CodOperador_DiaEqu) VALUES " &
+            "(66000, 1, '2024-03-01 08:00', 100, '2024-03-01 17:00', 150, 66000), (66000, 2, '2024-03-02 08:00', 160, '2024-03-02 17:00', 200, 66000)")
+
+        Dim sequencia = api.Postar("DiarioEquipamento/GravarDados", "{""usuario_logado"":"""",""info_dados"":{""NumPatEqu_DiaEqu"":66000,""DataSaida_DiaEqu"":""2024-03-03T08:00:00"",""HorimetroSaida_DiaEqu"":170," &
+            """Origem_DiaEqu"":""Patio"",""DescServ_DiaEqu"":""Terraplenagem"",""CodOperador_DiaEqu"":66000,""EmpObrLotacao_DiaEqu"":32762,""CodObrLotacao_DiaEqu"":""DE660""}}")
+
+        Assert.Equal("0", sequencia)
+        Assert.Equal(2, CInt(api.Executar("SELECT COUNT(*) FROM DiarioEquipamento WHERE NumPatEqu_DiaEqu = 66000")))
+    End Sub
 End Class
