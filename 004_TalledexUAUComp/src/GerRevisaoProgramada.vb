@@ -470,7 +470,7 @@ Public Class GerRevisaoProgramada
                 ' same row.
                 RevisaoProgramadaJoins.Join(Repositorio, RevisaoProgramadaJoins.JoinBetween.RevisaoProgramada_And_RevisaoPatrimonio, JoinParameter.enumJoinType.JoinInner)
                 ' MAX(Num_RevProg) is taken per group of every other selected column, and Top 1
-                ' keeps a single group. The alias keeps the column name Num_RevProg, so
+                ' keeps the group of the highest number. The alias keeps the column name Num_RevProg, so
                 ' ProgramarRevisao can read it as the last number and add 1.
                 .Aggregate.Num_RevProg.Function = AggregateParameter.Func.Max
                 .Aggregate.Num_RevProg.Alias = "Num_RevProg"
@@ -504,6 +504,7 @@ Public Class GerRevisaoProgramada
                     .AddGroupBy("AntUtilizacao_RevPat")
                     .AddGroupBy("FreqDia_RevPat")
                     .AddGroupBy("AntDia_RevPat")
+                    .AddOrderBy("Num_RevProg", WhereParameter.Dir.DESC)
                     .Load()
                 End With
             End With

@@ -69,4 +69,25 @@ Public Class AbastecimentoTests
         Assert.Equal({1, 2}, linhas("ConsultarAbastecimentoEquipamentoPorCodigoEquipamentoEPeriodo", "{""codigo_equipamento"":18030,""periodo_de"":""2024-03-01"",""periodo_ate"":""2024-03-10""}").
             Select(Function(l) CInt(l("NumSeq_Abas"))).OrderBy(Function(n) n))
     End Sub
+
+    ''' <summary>
+    ''' A fill-up past the next revision's odometer programs the revision after the equipment's last concluded one (frequency 5000,
+    ''' anticipation 200: the last, concluded at 15000, is due from 19800).
+    ''' </summary>
+    <Fact>
+    Public Sub AbastecimentoProgramaARevisaoSeguinteAUltima()
+        api.Executar("INSERT INTO Pessoas (Cod_pes, Nome_pes) VALUES (66010, 'Operador'), (66011, 'Posto')")
+        api.Executar("INSERT INTO InsumosGeral (Cod_ins, Descr_ins) VALUES ('I66010', 'Caminhao')")
+        api.Executar("INSERT INTO TipoCombustivel (Codigo_TComb, Descricao_TComb) VALUES ('T6601', 'Diesel')")
+        api.Executar("INSERT INTO Patrimonio (Num_Pat, Empresa_Pat, Obra_Pat, CodIns_Pat) VALUES (66010, 32763, 'AB660', 'I66010')")
+        api.Executar("INSERT INTO RevisaoGeral (Codigo_RevGer, Descricao_RevGer) VALUES (66010, 'Troca de oleo')")
+        api.Executar("INSERT INTO RevisaoPatrimonio (NumPat_RevPat, CodRevGer_RevPat, FreqUtilizacao_RevPat, AntUtilizacao_RevPat, FreqDia_RevPat, AntDia_RevPat, HodoInicial_RevPat, DataInicial_RevPat) VALUES (66010, 66010, 5000, 200, 99999, 0, 0, '2024-01-01')")
+        api.Executar("INSERT INTO RevisaoProgramada (NumPat_RevProg, CodRevPat_RevProg, Num_RevProg, Status_RevProg, HodometroRetorno_RevProg, ValorPrevisto_RevProg, DataTermino_RevProg) VALUES " &
+            "(66010, 66010, 1, 4, 10000, 0, '2024-02-01'), (66010, 66010, 2, 4, 15000, 0, '2024-06-01')")
+
+        api.Postar("Abastecimento/GravarAbastecimento", "{""info_abastecimento"":{""NumPatEqu_Abas"":66010,""EmpObr_Abas"":32763,""CodObr_Abas"":""AB660"",""HodometroFinal_Abas"":19900," &
+            """Qtde_Abas"":40,""ValorUnt_Abas"":6.2,""CodOperador_Abas"":66010,""CodForn_Abas"":66011,""DataCad_Abas"":""2024-07-01"",""UsrCad_Abas"":""ROOT"",""CodTComb_Abas"":""T6601""}}")
+
+        Assert.Equal("1 2 3", CStr(api.Executar("SELECT GROUP_CONCAT(Num_RevProg, ' ') FROM RevisaoProgramada WHERE NumPat_RevProg = 66010")))
+    End Sub
 End Class
