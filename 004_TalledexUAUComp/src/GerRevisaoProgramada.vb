@@ -920,7 +920,8 @@ Public Class GerRevisaoProgramada
                 ' an HodTerminoAbas of 14800 or more makes the revision due.
                 ProxHodRevisao = CalcProxHodometro(RevisaoProgramada, ProxHodRevisao)
 
-                If HodTerminoAbas >= ProxHodRevisao OrElse Date.Now >= ProximaDataRevisao Then
+                ' Date.MinValue is IdentificarProxDataRevisao's "no day frequency": only the odometer counts then.
+                If HodTerminoAbas >= ProxHodRevisao OrElse (Date.Now >= ProximaDataRevisao AndAlso ProximaDataRevisao > Date.MinValue) Then
                     'Preenchendo Dados da Revisão---------------------------------------------------------
                     'Obs.: É necessário que seja preenchido, para a proposta de ProgramarRevisoes a partir de uma revisão Concluida, que
                     '      seja definido a origem como Revisão Programada

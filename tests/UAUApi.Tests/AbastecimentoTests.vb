@@ -90,4 +90,21 @@ Public Class AbastecimentoTests
 
         Assert.Equal("1 2 3", CStr(api.Executar("SELECT GROUP_CONCAT(Num_RevProg, ' ') FROM RevisaoProgramada WHERE NumPat_RevProg = 66010")))
     End Sub
+
+    ''' <summary>A revision counted by odometer alone (no days) is not programmed by a fill-up before its next odometer (10000 + 5000 - 200).</summary>
+    <Fact>
+    Public Sub RevisaoSemFrequenciaEmDiasNaoEProgramadaAntesDoHodometro()
+        api.Executar("INSERT INTO Pessoas (Cod_pes, Nome_pes) VALUES (66020, 'Operador'), (66021, 'Posto')")
+        api.Executar("INSERT INTO InsumosGeral (Cod_ins, Descr_ins) VALUES ('I66020', 'Caminhao')")
+        api.Executar("INSERT INTO TipoCombustivel (Codigo_TComb, Descricao_TComb) VALUES ('T6602', 'Diesel')")
+        api.Executar("INSERT INTO Patrimonio (Num_Pat, Empresa_Pat, Obra_Pat, CodIns_Pat) VALUES (66020, 32763, 'AB662', 'I66020')")
+        api.Executar("INSERT INTO RevisaoGeral (Codigo_RevGer, Descricao_RevGer) VALUES (66020, 'Troca de oleo')")
+        api.Executar("INSERT INTO RevisaoPatrimonio (NumPat_RevPat, CodRevGer_RevPat, FreqUtilizacao_RevPat, AntUtilizacao_RevPat, HodoInicial_RevPat, DataInicial_RevPat) VALUES (66020, 66020, 5000, 200, 0, '2024-01-01')")
+        api.Executar("INSERT INTO RevisaoProgramada (NumPat_RevProg, CodRevPat_RevProg, Num_RevProg, Status_RevProg, HodometroRetorno_RevProg, ValorPrevisto_RevProg, DataTermino_RevProg) VALUES (66020, 66020, 1, 4, 10000, 0, '2024-02-01')")
+
+        api.Postar("Abastecimento/GravarAbastecimento", "{""info_abastecimento"":{""NumPatEqu_Abas"":66020,""EmpObr_Abas"":32763,""CodObr_Abas"":""AB662"",""HodometroFinal_Abas"":11000," &
+            """Qtde_Abas"":40,""ValorUnt_Abas"":6.2,""CodOperador_Abas"":66020,""CodForn_Abas"":66021,""DataCad_Abas"":""2024-07-01"",""UsrCad_Abas"":""ROOT"",""CodTComb_Abas"":""T6602""}}")
+
+        Assert.Equal(1, CInt(api.Executar("SELECT COUNT(*) FROM RevisaoProgramada WHERE NumPat_RevProg = 66020")))
+    End Sub
 End Class
