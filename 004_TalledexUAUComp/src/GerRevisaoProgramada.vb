@@ -1158,10 +1158,10 @@ Public Class GerRevisaoProgramada
         Try
             With DadosRevisaoProgramada
                 ' For a new revision Num_RevProg is 0, so this lookup matches every revision of
-                ' the asset and code. When any exists, the status compared is that of the first
-                ' row; when none exists, the current status is taken as 0.
+                ' the asset and code; a new revision has no status yet, so its current status is
+                ' taken as 0, as when none exists.
                 Dim RP As RevisaoProgramada = ConsultarRevisaoProgramadaPorChave(.Num_RevProg, .CodRevPat_RevProg, .NumPat_RevProg)
-                If RP.RowCount > 0 Then
+                If .Num_RevProg > 0 AndAlso RP.RowCount > 0 Then
                     resultado = ValidarMudancaStatus(RP.GetInfoData.Status_RevProg, DadosRevisaoProgramada)
                 Else
                     resultado = ValidarMudancaStatus(0, DadosRevisaoProgramada)

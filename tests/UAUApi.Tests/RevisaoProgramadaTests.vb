@@ -117,4 +117,22 @@ Public Class RevisaoProgramadaTests
         Assert.Equal({"O22400 Oleo 22400 Litro Motores 22400"}, itens(1))
         Assert.Equal({"F22400 Filtro 22400 Litro Motores 22400"}, itens(2))
     End Sub
+
+    ''' <summary>A new programmed revision may not be saved approved (2) straight away, even beside another revision of the asset already scheduled.</summary>
+    <Fact>
+    Public Sub NovaRevisaoNaoNasceAprovada()
+        For Each comando In {
+            "INSERT INTO InsumosGeral (Cod_ins, Descr_ins) VALUES ('I66030', 'Caminhao')",
+            "INSERT INTO RevisaoGeral (Codigo_RevGer, Descricao_RevGer) VALUES (66030, 'Troca de oleo')",
+            "INSERT INTO Patrimonio (Num_Pat, Empresa_Pat, Obra_Pat, CodIns_Pat, CodPat_Pat, Status_Pat) VALUES (66030, 32764, '66030', 'I66030', 'CAM-66', 0)",
+            "INSERT INTO Equipamento (NumPat_Equ, Placa_Equ) VALUES (66030, 'ABC6603')",
+            "INSERT INTO RevisaoProgramada (NumPat_RevProg, CodRevPat_RevProg, Num_RevProg, Programacao_RevProg, Status_RevProg, DataInicio_RevProg) VALUES (66030, 66030, 1, 0, 1, '2024-05-01')"}
+            api.Executar(comando)
+        Next
+
+        api.Postar("RevisaoProgramada/GravarDadosRevisaoProgramada", "{""dadosrevisao_programada"":{""numpat_revprog"":66030,""codrevpat_revprog"":66030,""num_revprog"":0," &
+            """programacao_revprog"":0,""status_revprog"":2,""dataprevista_revprog"":""2024-06-01"",""datainicio_revprog"":""2024-06-01"",""dataalt_revprog"":""2024-03-01"",""usralt_revprog"":""ANA""}}")
+
+        Assert.Equal(1, CInt(api.Executar("SELECT COUNT(*) FROM RevisaoProgramada WHERE NumPat_RevProg = 66030")))
+    End Sub
 End Class
