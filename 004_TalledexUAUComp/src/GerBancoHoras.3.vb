@@ -82,7 +82,7 @@ Public Function ConsultarLancamentosPorBancoHoras(codBancoHoras As Integer) As R
                                                 FROM CapRhHistorico AS crh
                                                 INNER JOIN BancoHoraSindicato AS bhs
                                                 ON crh.CodSind_CapRhHist = bhs.CodSind_bhs
-                                              WHERE crh.NumCapRH_CapRhHist = CapacitacaoRH.CodPesSind_CapRh 
+                                              WHERE crh.NumCapRH_CapRhHist = CapacitacaoRH.Num_CapRH 
                                                 AND bhs.CodBch_bhs = TabBancoHoras.Codigo_bch
                                                 AND DataFolha_CapRhBH BETWEEN DataInicio_bhs AND ISNULL(DataTermino_bhs,DataFolha_CapRhBH)) AS TabLancHistoSindicato                            
                            WHERE TabLancHistoSindicato.codBancoHR IS NOT NULL

@@ -19,4 +19,23 @@ Public Class BancoHorasTests
         Assert.Equal("ANA DO BANCO", lancamento.NomeFuncionario)
         Assert.Equal(7501, lancamento.NumCapRH)
     End Sub
+
+    ' A bank's entries (ConsultarLancamentosPorBancoHoras) take in an employee whose union was linked to the bank through
+    ' the employee's union history: the employee now in union 66101, earlier in 66102, the union the bank names.
+    <Fact>
+    Public Sub LancamentosDoBancoPeloHistoricoDeSindicatoDoFuncionario()
+        _banco.Executar("INSERT INTO Pessoas (Cod_pes, Nome_pes) VALUES (66100, 'BRUNO DO BANCO')")
+        _banco.Executar("INSERT INTO Empresas (Codigo_emp, Desc_emp) VALUES (32764, 'Empresa 66100')")
+        _banco.Executar("INSERT INTO Obras (Empresa_obr, Cod_obr, Descr_obr) VALUES (32764, 'BH661', 'Obra 66100')")
+        _banco.Executar("INSERT INTO CapacitacaoRH (Num_CapRH, CodPes_CapRH, Empresa_CapRH, Obra_CapRH, MatFunc_CapRH, CodPesSind_CapRh) VALUES (66100, 66100, 32764, 'BH661', '66100', 66101)")
+        _banco.Executar("INSERT INTO CapRhHistorico (NumCapRH_CapRhHist, DataFolha_CapRhHist, CodSind_CapRhHist) VALUES (66100, '2024-01-01', 66102)")
+        _banco.Executar("INSERT INTO BancoHoras (Codigo_bch, Descricao_bch, InicioVigencia_bch, LimiteHora_bch) VALUES (66100, 'Banco 66100', '2024-01-01', 1)")
+        _banco.Executar("INSERT INTO BancoHoraSindicato (Num_bhs, CodBch_bhs, CodSind_bhs, CodEmp_bhs, DataInicio_bhs) VALUES (66100, 66100, 66102, 32764, '2024-01-01')")
+        _banco.Executar("INSERT INTO CapRHBancoHoras (NumSeq_CapRhBH, NumCapRh_CapRhBH, DataFolha_CapRhBH, TipoLanc_CapRhBH, Quantidade_CapRhBH, StatusBanco_CapRhBH) VALUES (1, 66100, '2024-03-01', 0, 2, 0)")
+
+        Dim lancamentos = New Talledex.UAU.Comp.GerBancoHoras().ConsultarLancamentosPorBancoHoras(66100)
+
+        Assert.False(lancamentos.EOF)
+        Assert.Equal("66100 2", $"{lancamentos.Fields("CodPes_CapRH").Value} {CDbl(lancamentos.Fields("Horaslancadas").Value)}")
+    End Sub
 End Class
