@@ -832,7 +832,7 @@ Imports Talledex.UAU.DAL
                         End If
                     End If
 
-                    If Coordenadas IsNot Nothing Then
+                    If resultado.Sucesso AndAlso Coordenadas IsNot Nothing Then
                         resultado = gerCoordTerreno.GravarCoordenadas( _
                                                         Coordenadas.ListaCoordenadas, terrenoInfo.Codigo_Terr)
                         If Not resultado.Sucesso Then

@@ -173,4 +173,21 @@ Public Class TerrenoTests
             """valormetro_of"":0,""proposta_of"":""Sem metro"",""aprovado_of"":0,""tipoproposta_of"":0,""valorproposta_of"":240000},""usuario_logado"":""""}"))
         Assert.Equal(0, CInt(api.Executar("SELECT COUNT(*) FROM OfertaTerreno WHERE CodTerr_Of = 'T50050'")))
     End Sub
+
+    ''' <summary>A plot saved again by a user who may not alter plots keeps its boundary points, as it keeps its other data.</summary>
+    <Fact>
+    Public Sub TerrenoSemPermissaoDeAlteracaoMantemSuasCoordenadas()
+        api.Permitir("VBTERRENO")
+        api.Executar("INSERT INTO Terreno (Codigo_Terr, Descricao_Terr, Area_Terr, AreaSaldo_Terr) VALUES ('T67000', 'Gleba 67000', 1000, 1000)")
+        api.Executar("INSERT INTO CoordenadasTerreno (Codigo_CoorTerr, NumSeq_CoorTerr, Latitude_CoorTerr, Longitude_CoorTerr) VALUES ('T67000', 1, '-16.1', '-49.1')")
+        api.Executar("UPDATE UsrProg SET Atrib_up = 110 WHERE User_up = '' AND Prog_up = 'VBTERRENO'")
+        Try
+            api.Postar("Terreno/GravarTerreno", "{""login_usuario"":"""",""cod_terreno"":""T67000"",""desc_terreno"":""Gleba 67000"",""descdetalhada_terreno"":""Perto do rio""," &
+                """area_total"":1000,""coordenadas"":[[""-17.2"",""-50.2""]]}")
+        Finally
+            api.Executar("UPDATE UsrProg SET Atrib_up = 126 WHERE User_up = '' AND Prog_up = 'VBTERRENO'")
+        End Try
+
+        Assert.Equal("-16.1 -49.1", CStr(api.Executar("SELECT Latitude_CoorTerr + ' ' + Longitude_CoorTerr FROM CoordenadasTerreno WHERE Codigo_CoorTerr = 'T67000'")))
+    End Sub
 End Class
