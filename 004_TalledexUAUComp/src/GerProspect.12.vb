@@ -159,7 +159,7 @@ Partial Public Class GerProspect
                 Return EnumTelefoneProspect.OutroProspect
             Else
                 Dim objPessoa As New GerPessoas
-                If objPessoa.ExisteTelefonePessoa(Fone_ptl, DDD_ptl, Pes_Tel, blnValidaPesPros, GerPessoas.EnumTipoComparacao.Igual) Then
+                If objPessoa.ExisteTelefonePessoa(Fone_ptl, DDD_ptl, Pes_Tel, blnValidaPesPros, GerPessoas.EnumTipoComparacao.Diferente) Then
                     Return EnumTelefoneProspect.OutraPessoa
                 End If
             End If

@@ -358,4 +358,14 @@ Public Class ProspectTests
         Dim linha = JArray.Parse(api.Postar("Prospect/ConsultarDadosAdicionaisProspect", "{""cod_prospect"": 65001}"))(0)("DadosAdicionais")(1)
         Assert.Equal("Av Trabalho Loja Sul", $"{linha("Endereco_pend")} {linha("NomeEmp_pend")}")
     End Sub
+
+    ''' <summary>A phone held by another person is told apart (OutraPessoa, 3) when the request names the prospect's own person.</summary>
+    <Fact>
+    Public Sub TelefoneDeOutraPessoaEApontadoComAPessoaDoProspect()
+        api.Executar("INSERT INTO Pessoas (Cod_pes, Nome_pes) VALUES (45010, 'Dono'), (45011, 'Cliente')")
+        api.Executar("INSERT INTO PesTel (Pes_tel, Ddd_tel, Fone_tel, Tipo_tel, Principal_tel) VALUES (45010, '62', '39995010', 0, 1)")
+        Dim telefones = "[{\""ProspectTel\"":[{\""DDD_ptl\"":\""System.String\"",\""Fone_ptl\"":\""System.String\"",\""Ramal_ptl\"":\""System.String\"",\""Tipo_ptl\"":\""System.String\""}]}]"
+
+        Assert.Equal("3", api.Postar("Prospect/ValidarTelefoneProspect", "{""num_prosp"":45012,""d_d_d"":""62"",""telefone"":""39995010"",""cod_pes"":45011,""dsprosp_tel_json"":""" & telefones & """}"))
+    End Sub
 End Class
