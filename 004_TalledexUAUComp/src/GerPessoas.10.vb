@@ -150,9 +150,9 @@ Partial Public Class GerPessoas
             ExcluirDeclaracaoEscolar(codPessoa, codPessoaDep)
 
             objDependente.Delete(codPessoaDep, codPessoa)
-            ' For a child or stepchild, the record with the two codes in reverse order is deleted
-            ' as well. Other degrees delete only one record.
-            If codGrauParentesco = [Global].Enumeradores.GrauParentesco.FilhoOuEnteado Then
+            ' For a spouse, the record with the two codes in reverse order is deleted as well, as
+            ' the spouse pair is written both ways. Other degrees delete only one record.
+            If codGrauParentesco = GerCapacitacao.EnTipoDependente.Conjuge Then
                 objDependente.Delete(codPessoa, codPessoaDep)
             End If
 

@@ -368,4 +368,16 @@ Public Class ProspectTests
 
         Assert.Equal("3", api.Postar("Prospect/ValidarTelefoneProspect", "{""num_prosp"":45012,""d_d_d"":""62"",""telefone"":""39995010"",""cod_pes"":45011,""dsprosp_tel_json"":""" & telefones & """}"))
     End Sub
+
+    ''' <summary>Deleting a prospect's spouse (kinship 1) with the people kept in step deletes both rows of the linked people's spouse pair, as the prospect's own pair is.</summary>
+    <Fact>
+    Public Sub ConjugeExcluidoNosDoisSentidosDasPessoasVinculadas()
+        api.Executar("INSERT INTO Pessoas (Cod_pes, Nome_pes, Tipo_pes) VALUES (45030, 'Ivo Lima', 0), (45031, 'Ana Lima', 0)")
+        api.Executar("INSERT INTO Prospect (Num_ppt, Nome_ppt, Tipo_ppt, DataCad_ppt, UsrCad_ppt, CodPes_ppt) VALUES (45030, 'Ivo Lima', 0, '2024-05-02', 'ANA', 45030), (45031, 'Ana Lima', 0, '2024-05-02', 'ANA', 45031)")
+        api.Executar("INSERT INTO ProspectDependente (NumPpt_Pdep, NumPptDep_Pdep, NumGPar_Pdep) VALUES (45030, 45031, 1), (45031, 45030, 1)")
+        api.Executar("INSERT INTO Dependente (CodFunc_Dep, CodDepCad_Dep, NumGPar_Dep) VALUES (45030, 45031, 1), (45031, 45030, 1)")
+
+        api.Postar("Prospect/ExcluirDependenteProspect", "{""cod_prospect"": 45030, ""cod_dependente"": 45031, ""grau_parentesco"": 1, ""atualizar_pessoas"": true, ""usuario_logado"": ""ana""}")
+        Assert.Equal(0, CInt(api.Executar("SELECT COUNT(*) FROM Dependente WHERE CodFunc_Dep IN (45030, 45031) OR CodDepCad_Dep IN (45030, 45031)")))
+    End Sub
 End Class
