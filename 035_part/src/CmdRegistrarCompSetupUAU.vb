@@ -47,9 +47,9 @@ Public Class CmdRegistrarCompSetupUAU
     Public Overrides Function Executar() As Boolean
         Dim util As New Utils
         Dim cmdUpgrSp As New CmdExecutaSetupUAU(Me.Parametros.Replace("REGCOMPSETUPSP", "SETUPSP"))
-        ' Reuses the same command line with SETUPSP replaced by REGCOMP; the replace is
+        ' Reuses the same command line with the command REGCOMPSETUPSP named REGCOMP; the replace is
         ' case-sensitive.
-        Dim cmdRegComp As New CmdRegistrarComp(Me.Parametros.ToString.Replace("SETUPSP", "REGCOMP").ToString)
+        Dim cmdRegComp As New CmdRegistrarComp(Me.Parametros.ToString.Replace("REGCOMPSETUPSP", "REGCOMP").ToString)
 
         Try
             AddHandler cmdUpgrSp.ExecutarAcao, AddressOf Me.OnExecutarAcao

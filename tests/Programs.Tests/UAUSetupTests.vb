@@ -99,6 +99,15 @@ Public Class UAUSetupTests
     End Sub
 
     <Fact>
+    Public Sub REGCOMPSETUPSP_SVC_registra_pelo_GerModulosSvc()
+        Using New Servico("063_part", "GerModulosSvc.exe", 8731)
+            ' With no setup named (no /N) the setup counts as installed: the service gets the REGCOMP line and registers.
+            Dim saidaTexto = Rodar(PastaComArquivos(), setup, "/REGCOMPSETUPSP /SVC /P=orig /Fcomp.ocx:vb6")
+            Assert.Contains("Registrando componente comp.ocx", saidaTexto)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub UPDATEGERMODULOS_chega_ao_MonitorUAU()
         Using New Servico("052_My", "MonitorUAU.exe", 8736)
             Dim saidaTexto = Rodar(PastaComArquivos(), setup, "/UPDATEGERMODULOS /PO=orig /Fleia.txt")
