@@ -149,7 +149,6 @@ Public Class Utils
 
     Public Shared Sub ValidarErrosLog(ByVal ex As Exception, chave As String)
         GerModulos.RegistrarEventLog("Erro ocorrido na chave : " & chave & vbCrLf & "MENSAGEM : " & ex.Message & vbCrLf & "DETALHES: " & ex.StackTrace)
-        Throw ex
     End Sub
 
     Public Shared Function TestaPermissaoEscritaNaPasta(Caminho As String) As Boolean

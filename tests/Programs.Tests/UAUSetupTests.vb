@@ -89,6 +89,18 @@ Public Class UAUSetupTests
     End Sub
 
     <Fact>
+    Public Sub SETUPSP_falha_na_copia_do_setup_segue_para_a_instalacao()
+        Using New Servico("063_part", "GerModulosSvc.exe", 8734)
+            ' The setup stands only under the "\" name the version check reads: its copy to dest fails, is logged, and the setup is still asked of the service.
+            Dim pasta = PastaComArquivos()
+            File.WriteAllText(Path.Combine(pasta, "orig\setup.exe"), "setup")
+            Dim saidaTexto = Rodar(pasta, setup, "/SETUPSP /PO=orig /P=dest /Asetup.exe /NSetupUAU /V1.0")
+            Assert.Contains("Não foi possivel copiar o arquivo do SETUP do UAU será feito uma nova tentativa.", saidaTexto)
+            Assert.Contains("Analisando se o setup UAU do computador é compatível...", saidaTexto)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub REGCOMPSETUPSP_registra_so_com_o_setup_instalado()
         Using New Servico("063_part", "GerModulosSvc.exe", 8734)
             Dim saidaTexto = Rodar(PastaComArquivos(), setup, "/REGCOMPSETUPSP /P=orig /Fcomp.ocx:vb6 /Asetup.exe /NSetupUAU /V1.0")
