@@ -112,7 +112,7 @@ Public Class Utils
 
             Return False
         Catch ex As Exception
-            ' ValidarErrosLog writes the log and rethrows, so the error still reaches the caller.
+            ' ValidarErrosLog writes the log and the Throw below passes the error on to the caller.
             ValidarErrosLog(ex, "ExisteNovaVersaoArquivo")
             Throw
         End Try
@@ -245,7 +245,6 @@ Public Class Utils
         RegistraLog("Erro ocorrido na chave : " & chave & vbCrLf &
                         "MENSAGEM : " & ex.Message & vbCrLf &
                         "DETALHES: " & ex.StackTrace)
-        Throw ex
 
     End Sub
 

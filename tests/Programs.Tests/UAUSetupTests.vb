@@ -75,6 +75,17 @@ Public Class UAUSetupTests
     End Sub
 
     <Fact>
+    Public Sub REGCOMP_SVC_em_minusculas_registra_apesar_do_erro_do_setup()
+        Using New Servico("063_part", "GerModulosSvc.exe", 8731)
+            ' The service names its setup check by replacing "REGCOMP", which a line in lower case lacks: the check
+            ' refuses the command, reports it, and the registration goes on.
+            Dim saidaTexto = Rodar(PastaComArquivos(), setup, "/regcomp /SVC /P=orig /Fcomp.ocx:vb6")
+            Assert.Contains("Erro na Instalação do SETUP - UAU.", saidaTexto)
+            Assert.Contains("Registrando componente comp.ocx", saidaTexto)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub SETUPSP_pede_a_instalacao_ao_GerModulosSvc()
         Using New Servico("063_part", "GerModulosSvc.exe", 8734)
             Dim saidaTexto = Rodar(PastaComArquivos(), setup, "/SETUPSP /PO=orig /P=dest /Asetup.exe /NSetupUAU /V1.0.0.0 /RF=4.8")
