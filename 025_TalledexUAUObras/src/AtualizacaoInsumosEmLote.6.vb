@@ -23,12 +23,12 @@ Partial Public Class AtualizacaoInsumosEmLote
             Dim statusAlternaParaInativo = Enumerable.FirstOrDefault(camposAlteradosTupla.Where(
                     Function(itemCampos) itemCampos.ValorOriginal = "0" AndAlso
                     itemCampos.ValorNovo = "1" AndAlso
-                    itemCampos.CampoAlterado = "Status"))
+                    itemCampos.CampoAlterado = "status"))
 
             Dim confirmadoDeSimANao = Enumerable.FirstOrDefault(camposAlteradosTupla.Where(
             Function(itemCampos) itemCampos.ValorOriginal = "1" AndAlso
             itemCampos.ValorNovo = "0" AndAlso
-            itemCampos.CampoAlterado = "Confirmado?"))
+            itemCampos.CampoAlterado = "confirmado"))
 
             ' Item4 is the CampoAlterado element of the tuple.
             Dim haAcordoVigente = Not IsNothing(statusAlternaParaInativo) AndAlso statusAlternaParaInativo.Item4 = "1"

@@ -77,4 +77,22 @@ Public Class InsumosGeralTests
         Assert.Equal(31.2346, CDbl(api.Executar("SELECT CAST(Preco_ins AS FLOAT) FROM InsumosGeral WHERE Cod_ins = 'I28400'")))
         Assert.Equal(0, CInt(api.Executar("SELECT COUNT(*) FROM InsumosGeral WHERE Cod_ins = 'I28499'")))
     End Sub
+
+    ''' <summary>
+    ''' A supply made inactive while a corporate agreement in force holds it is saved, and the answer tells that the agreement holds
+    ''' it (the informative check of the batch update).
+    ''' </summary>
+    <Fact>
+    Public Sub InsumoInativadoEmAcordoVigenteEAvisado()
+        api.Permitir("OBINSGER")
+        api.Executar("INSERT INTO ConfigGerais (Item_cfg, Configuracao_cfg, Valor_cfg) SELECT 'ConfGeral', 'WPreUnitCasasDec', '4' WHERE NOT EXISTS (SELECT 1 FROM ConfigGerais WHERE Item_cfg = 'ConfGeral' AND Configuracao_cfg = 'WPreUnitCasasDec')")
+        api.Executar("INSERT INTO InsumosGeral (Cod_ins, Descr_ins, Unid_ins, AtInat_ins) VALUES ('I51001', 'Areia 51001', 'M3', 0)")
+        api.Executar("INSERT INTO AcordoCorporativo (Num_ac, DataInicio_ac, DataTermino_ac, AtInat_ac) VALUES (51001, '2020-01-01', '2099-12-31', 0)")
+        api.Executar("INSERT INTO AcordoCorporativoInsumos (Num_aci, NumAc_aci, CodIns_aci) VALUES (51001, 51001, 'I51001')")
+
+        Dim resposta = CStr(JToken.Parse(api.Postar("InsumosGeral/AtualizarInsumosGeral", "{""listaInsumosAtualizar"":[{""codigo"":""I51001"",""status"":1}]}")))
+
+        Assert.Contains("Foi alterado o campo 'Status' para inativo, no entanto existe acordo(s) corporativo(s) vigente(s)", resposta)
+        Assert.Equal(1, CInt(api.Executar("SELECT AtInat_ins FROM InsumosGeral WHERE Cod_ins = 'I51001'")))
+    End Sub
 End Class
