@@ -155,4 +155,26 @@ Public Class ObrasTests
             Assert.Equal({"32760"}, lidas.GetDataSet().Tables(0).Rows.Cast(Of DataRow)().Select(Function(r) CStr(r("Codigo_emp"))))
         End Using
     End Sub
+
+    ''' <summary>
+    ''' 025 Orcamento.AlterarServicoOrcamento (Orcamento/AlterarServicoOrcamento, for the signed-in user, which the API's tests can't
+    ''' give): a new quantity with a start date past the stored end date is refused with its reason and the quantity stays.
+    ''' </summary>
+    <Fact>
+    Public Sub ServicoDoOrcamentoComDataInicialAposAFinalNaoTemAQuantidadeAlterada()
+        _banco.Executar("INSERT INTO Usuarios (Login_usr, Nome_usr, Status_usr) VALUES ('U51010', 'Ana', 0);
+                         INSERT INTO UsrProg (User_up, Prog_up, Atrib_up) VALUES ('U51010', 'OBORCOBR', 126);
+                         INSERT INTO Obras (Empresa_obr, Cod_obr, Descr_obr, Status_obr, ControlaServExterno_obr) VALUES (32754, 'H5A', 'Torre', 0, 0);
+                         INSERT INTO Orcamento (Empresa_orc, Obra_orc, Cod_orc, Desc_orc) VALUES (32754, 'H5A', 1, 'Torre');
+                         INSERT INTO Planilha (Empresa_pla, Obra_pla, NumOrca_pla, Serv_pla, Item_pla, Qdade_pla, Dini_pla, Dfim_pla) VALUES (32754, 'H5A', 1, 'S51010', '01', 100, '2024-01-01', '2024-03-31')")
+
+        Dim retorno = New Talledex.UAU.Obras.Classes.Orcamento(32754, "H5A", 1, "01", "S51010", "U51010").AlterarServicoOrcamento(150, #2024-04-01#, Nothing)
+
+        Assert.Equal("A data inicial não pode ser maior do que a final: 31/03/2024", retorno)
+        Dim quantidade As New DataTable
+        Using adaptador As New SqlClient.SqlDataAdapter("SELECT Qdade_pla FROM Planilha WHERE Empresa_pla = 32754", _banco.Conexao)
+            adaptador.Fill(quantidade)
+        End Using
+        Assert.Equal(100, CDbl(quantidade.Rows(0)(0)))
+    End Sub
 End Class

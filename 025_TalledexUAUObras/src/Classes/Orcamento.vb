@@ -266,7 +266,7 @@ Public Class Orcamento
             resultado = ValidarAlterarServico(quantidade, dataInicio, dataFim)
 
 
-            If Not resultado.Sucesso Then
+            If Not resultado.Sucesso OrElse Not String.IsNullOrEmpty(resultado.Mensagem) Then
                 If Not String.IsNullOrEmpty(resultado.Mensagem) Then
                     Return resultado.Mensagem
                 Else
