@@ -21,12 +21,12 @@ Partial Public Class AtualizacaoInsumosEmLote
         Try
 
             Dim statusAlternaParaInativo = Enumerable.FirstOrDefault(camposAlteradosTupla.Where(
-                    Function(itemCampos) itemCampos.ValorOriginal = "0" AndAlso
+                    Function(itemCampos) itemCampos.CodigoInsumo = info.Cod_ins AndAlso itemCampos.ValorOriginal = "0" AndAlso
                     itemCampos.ValorNovo = "1" AndAlso
                     itemCampos.CampoAlterado = "status"))
 
             Dim confirmadoDeSimANao = Enumerable.FirstOrDefault(camposAlteradosTupla.Where(
-            Function(itemCampos) itemCampos.ValorOriginal = "1" AndAlso
+            Function(itemCampos) itemCampos.CodigoInsumo = info.Cod_ins AndAlso itemCampos.ValorOriginal = "1" AndAlso
             itemCampos.ValorNovo = "0" AndAlso
             itemCampos.CampoAlterado = "confirmado"))
 

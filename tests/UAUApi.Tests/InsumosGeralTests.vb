@@ -95,4 +95,19 @@ Public Class InsumosGeralTests
         Assert.Contains("Foi alterado o campo 'Status' para inativo, no entanto existe acordo(s) corporativo(s) vigente(s)", resposta)
         Assert.Equal(1, CInt(api.Executar("SELECT AtInat_ins FROM InsumosGeral WHERE Cod_ins = 'I51001'")))
     End Sub
+
+    ''' <summary>
+    ''' In a batch, a supply held by a corporate agreement in force whose description alone changes gets no notice of being made
+    ''' inactive because another supply of the batch was.
+    ''' </summary>
+    <Fact>
+    Public Sub AvisoDeInativacaoSoParaOInsumoInativado()
+        api.Permitir("OBINSGER")
+        api.Executar("INSERT INTO ConfigGerais (Item_cfg, Configuracao_cfg, Valor_cfg) SELECT 'ConfGeral', 'WPreUnitCasasDec', '4' WHERE NOT EXISTS (SELECT 1 FROM ConfigGerais WHERE Item_cfg = 'ConfGeral' AND Configuracao_cfg = 'WPreUnitCasasDec')")
+        api.Executar("INSERT INTO InsumosGeral (Cod_ins, Descr_ins, Unid_ins, AtInat_ins) VALUES ('I51011', 'Brita 51011', 'M3', 0), ('I51012', 'Cal 51012', 'SC', 0)")
+        api.Executar("INSERT INTO AcordoCorporativo (Num_ac, DataInicio_ac, DataTermino_ac, AtInat_ac) VALUES (51012, '2020-01-01', '2099-12-31', 0)")
+        api.Executar("INSERT INTO AcordoCorporativoInsumos (Num_aci, NumAc_aci, CodIns_aci) VALUES (51012, 51012, 'I51012')")
+
+        Assert.Equal("", CStr(JToken.Parse(api.Postar("InsumosGeral/AtualizarInsumosGeral", "{""listaInsumosAtualizar"":[{""codigo"":""I51011"",""status"":1},{""codigo"":""I51012"",""descricao"":""Cal hidratada 51012""}]}"))))
+    End Sub
 End Class
