@@ -110,4 +110,22 @@ Public Class InsumosGeralTests
 
         Assert.Equal("", CStr(JToken.Parse(api.Postar("InsumosGeral/AtualizarInsumosGeral", "{""listaInsumosAtualizar"":[{""codigo"":""I51011"",""status"":1},{""codigo"":""I51012"",""descricao"":""Cal hidratada 51012""}]}"))))
     End Sub
+
+    ''' <summary>
+    ''' In a batch, a supply with no default unit whose unit link is made inactive is saved so, not refused with the default unit
+    ''' of another supply of the batch as its own.
+    ''' </summary>
+    <Fact>
+    Public Sub UnidadePadraoAtualEDoProprioInsumo()
+        api.Permitir("OBINSGER")
+        api.Executar("INSERT INTO ConfigGerais (Item_cfg, Configuracao_cfg, Valor_cfg) SELECT 'ConfGeral', 'WPreUnitCasasDec', '4' WHERE NOT EXISTS (SELECT 1 FROM ConfigGerais WHERE Item_cfg = 'ConfGeral' AND Configuracao_cfg = 'WPreUnitCasasDec')")
+        api.Executar("INSERT INTO Unidade (Cod_Un, Descricao_Un, AtInat_Un) VALUES ('W5131', 'Saco 51031', 0), ('W5132', 'Quilo 51032', 0)")
+        api.Executar("INSERT INTO InsumosGeral (Cod_ins, Descr_ins, AtInat_ins) VALUES ('I51031', 'Gesso 51031', 0), ('I51032', 'Prego 51032', 0)")
+        api.Executar("INSERT INTO UnidInsumoGeral (CodIns_UnIns, CodUn_UnIns, Padrao_UnIns, AtInat_UnIns, UsrCad_UnIns, DataCad_UnIns) VALUES ('I51031', 'W5131', 0, 0, 'ANA', '2024-01-01'), ('I51032', 'W5132', 1, 0, 'ANA', '2024-01-01')")
+
+        api.Postar("InsumosGeral/AtualizarInsumosGeral", "{""listaInsumosAtualizar"":[{""codigo"":""I51031"",""unidadesInsumo"":[{""unidade"":""W5131"",""unidadePadrao"":0,""unidadeAtiva"":1}]}," &
+                   "{""codigo"":""I51032"",""unidadesInsumo"":[{""unidade"":""W5132"",""unidadePadrao"":1,""unidadeAtiva"":0}]}]}")
+
+        Assert.Equal(1, CInt(api.Executar("SELECT AtInat_UnIns FROM UnidInsumoGeral WHERE CodIns_UnIns = 'I51031'")))
+    End Sub
 End Class
