@@ -55,7 +55,7 @@ Partial Public Class AtualizacaoInsumosEmLote
                 End If
 
                 ' se o insumo possui a unidade padrão atual
-                If (insumoModelo.unidadesInsumo.FindIndex(Function(x) x.unidadePadrao = 1) = -1) Then
+                If insumoModelo.Alterar("unidade") AndAlso (insumoModelo.unidadesInsumo.FindIndex(Function(x) x.unidadePadrao = 1) = -1) Then
 
                     Dim indexUnidInsumoGeralInfoEncontrada = listaUnidadesInsumoGeral.FindIndex(Function(x) x.CodIns_UnIns = insumoModelo.codigo AndAlso CBool(x.Padrao_UnIns))
                     If indexUnidInsumoGeralInfoEncontrada <> -1 Then

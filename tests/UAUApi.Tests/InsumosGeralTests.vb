@@ -128,4 +128,18 @@ Public Class InsumosGeralTests
 
         Assert.Equal(1, CInt(api.Executar("SELECT AtInat_UnIns FROM UnidInsumoGeral WHERE CodIns_UnIns = 'I51031'")))
     End Sub
+
+    ''' <summary>A supply with a default unit whose description alone is sent, with no units, gets the new description.</summary>
+    <Fact>
+    Public Sub InsumoComUnidadePadraoAtualizadoSemUnidades()
+        api.Permitir("OBINSGER")
+        api.Executar("INSERT INTO ConfigGerais (Item_cfg, Configuracao_cfg, Valor_cfg) SELECT 'ConfGeral', 'WPreUnitCasasDec', '4' WHERE NOT EXISTS (SELECT 1 FROM ConfigGerais WHERE Item_cfg = 'ConfGeral' AND Configuracao_cfg = 'WPreUnitCasasDec')")
+        api.Executar("INSERT INTO Unidade (Cod_Un, Descricao_Un, AtInat_Un) VALUES ('W5141', 'Metro 51041', 0)")
+        api.Executar("INSERT INTO InsumosGeral (Cod_ins, Descr_ins, AtInat_ins) VALUES ('I51041', 'Tubo 51041', 0)")
+        api.Executar("INSERT INTO UnidInsumoGeral (CodIns_UnIns, CodUn_UnIns, Padrao_UnIns, AtInat_UnIns, UsrCad_UnIns, DataCad_UnIns) VALUES ('I51041', 'W5141', 1, 0, 'ANA', '2024-01-01')")
+
+        api.Postar("InsumosGeral/AtualizarInsumosGeral", "{""listaInsumosAtualizar"":[{""codigo"":""I51041"",""descricao"":""Tubo PVC 51041""}]}")
+
+        Assert.Equal("Tubo PVC 51041", api.Executar("SELECT Descr_ins FROM InsumosGeral WHERE Cod_ins = 'I51041'"))
+    End Sub
 End Class
