@@ -142,4 +142,16 @@ Public Class InsumosGeralTests
 
         Assert.Equal("Tubo PVC 51041", api.Executar("SELECT Descr_ins FROM InsumosGeral WHERE Cod_ins = 'I51041'"))
     End Sub
+
+    ''' <summary>A supply with no quality (SGQ) data yet given its specification gets its quality row with it.</summary>
+    <Fact>
+    Public Sub EspecificacaoSGQDeInsumoSemDadosDeQualidade()
+        api.Permitir("OBINSGER")
+        api.Executar("INSERT INTO ConfigGerais (Item_cfg, Configuracao_cfg, Valor_cfg) SELECT 'ConfGeral', 'WPreUnitCasasDec', '4' WHERE NOT EXISTS (SELECT 1 FROM ConfigGerais WHERE Item_cfg = 'ConfGeral' AND Configuracao_cfg = 'WPreUnitCasasDec')")
+        api.Executar("INSERT INTO InsumosGeral (Cod_ins, Descr_ins, AtInat_ins) VALUES ('I51051', 'Manta 51051', 0)")
+
+        api.Postar("InsumosGeral/AtualizarInsumosGeral", "{""listaInsumosAtualizar"":[{""codigo"":""I51051"",""especificacaoSGQ"":""Norma 51051""}]}")
+
+        Assert.Equal("Norma 51051", api.Executar("SELECT Especi_ins FROM insumossgq WHERE CodInsumo_ins = 'I51051'"))
+    End Sub
 End Class
