@@ -37,9 +37,8 @@ Partial Public Class GerPessoas
 				End If
 			End Select
 
-			' Registration is required for every document type. Len returns 0 for both an empty
-			' string and Nothing, so either one fails here.
-			If Len(pesDoc.Registro_Doc) = 0 Then
+			' The registry may not pass the column's 25 characters, as each limit below.
+			If Len(pesDoc.Registro_Doc) > 25 Then
 				_resultadoExecucao.Sucesso = False
 				_resultadoExecucao.AddMensagem($"O campo [Registro] do documento está com o tamanho acima do permitido: 25 | atual: {Len(pesDoc.Registro_Doc)}.")
 			End If

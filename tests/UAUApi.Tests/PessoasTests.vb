@@ -451,4 +451,17 @@ Public Class PessoasTests
         Assert.Contains("O Login informado está sendo utilizado por outra pessoa", texto)
         Assert.Equal(0, CInt(api.Executar("SELECT COUNT(*) FROM Pessoas WHERE Nome_pes = 'Iara 50091'")))
     End Sub
+
+    ''' <summary>An identity card whose registry is longer than the column's 25 characters is refused with the size message, and the person is not saved.</summary>
+    <Fact>
+    Public Sub RegistroDoRgAcimaDe25CaracteresERecusado()
+        api.Executar("INSERT INTO Usuarios (Login_usr, Nome_usr) VALUES ('U55100', 'Cadastro 55100')")
+        api.Executar("INSERT INTO Pessoas (Cod_pes, Nome_pes) VALUES (55100, 'Base 55100')")
+        Dim texto = api.Postar("Pessoas/GravarPessoa", "{""info_pes"":{""cod_pes"":0,""nome_pes"":""Rita 55100"",""tipo_pes"":0,""cpf_pes"":""55100551038"",""status_pes"":1," &
+            """dtcad_pes"":""2024-01-10"",""usrcad_pes"":""U55100"",""atinat_pes"":0,""cadastradoprefeituragyn_pes"":false,""habilitadoriscosacado_pes"":false}," &
+            """info_pesfis"":{""cod_pf"":0,""sexo_pf"":1,""estciv_pf"":0},""infopes_doc"":{""codpes_doc"":0,""tipo_doc"":1,""dataalt_doc"":""2024-01-10"",""registro_doc"":""551005510055100551005510055100""}}")
+
+        Assert.Contains("O campo [Registro] do documento está com o tamanho acima do permitido: 25 | atual: 30.", texto)
+        Assert.Equal(0, CInt(api.Executar("SELECT COUNT(*) FROM Pessoas WHERE Nome_pes = 'Rita 55100'")))
+    End Sub
 End Class
