@@ -464,4 +464,22 @@ Public Class PessoasTests
         Assert.Contains("O campo [Registro] do documento está com o tamanho acima do permitido: 25 | atual: 30.", texto)
         Assert.Equal(0, CInt(api.Executar("SELECT COUNT(*) FROM Pessoas WHERE Nome_pes = 'Rita 55100'")))
     End Sub
+
+    ''' <summary>With inactive people counted for documents (WValidarCpfCnpjPesInativa Sim), a person imported under an inactive person's CPF changes that person instead of adding another.</summary>
+    <Fact>
+    Public Sub ImportacaoAlteraPessoaInativaDoCpfQuandoInativasContam()
+        api.Permitir("OBIMPORTADADOS")
+        api.Permitir("GECLI")
+        api.Executar("INSERT INTO Pessoas (Cod_pes, Nome_pes, Tipo_pes, Cpf_pes, AtInat_pes) VALUES (55110, 'Inativa 55110', 0, '55110551154', 1)")
+        api.Executar("INSERT INTO ConfigGerais (Item_cfg, Configuracao_cfg, Valor_cfg) VALUES ('ConfGeral', 'WValidarCpfCnpjPesInativa', 'Sim')")
+        Try
+            Dim resposta = api.Cliente.PostAsync("api/v1/Pessoas/ImportarDadosPessoasParaUau", New StringContent(JsonConvert.SerializeObject(New With {.xml =
+                "<PessoaXSD><Pessoa><Descricao>Importada 55110</Descricao><FisJur>0</FisJur><CpfCnpj><Cpf>55110551154</Cpf></CpfCnpj><HabilitaRiscoSacado>0</HabilitaRiscoSacado>" &
+                "<Codigo>0</Codigo><Telefones/><PessoaJuridica/><PessoaFisica><Valor>0</Valor></PessoaFisica></Pessoa></PessoaXSD>"}), Text.Encoding.UTF8, "application/json")).Result
+            Assert.True(resposta.IsSuccessStatusCode, resposta.Content.ReadAsStringAsync().Result)
+        Finally
+            api.Executar("DELETE FROM ConfigGerais WHERE Item_cfg = 'ConfGeral' AND Configuracao_cfg = 'WValidarCpfCnpjPesInativa'")
+        End Try
+        Assert.Equal("1 55110 Importada 55110", api.Executar("SELECT CAST(COUNT(*) AS varchar) + ' ' + CAST(MAX(Cod_pes) AS varchar) + ' ' + MAX(Nome_pes) FROM Pessoas WHERE Cpf_pes = '55110551154'"))
+    End Sub
 End Class

@@ -1536,7 +1536,7 @@ Public Class GerPessoasImpDados
                     Ocorrencia = Enumeradores.AcaoRegistro.Inserir
                     PessoasInfo = Nothing
                 Else
-                    PessoasRepos = Pessoas.ConsultarPessoasPorCpfCnpj(pesImp.Cpf_pes, If(configGerais.ConfigValidarCpfCnpjPesInativa, EnumStatus.Ativos, EnumStatus.Ambos))
+                    PessoasRepos = Pessoas.ConsultarPessoasPorCpfCnpj(pesImp.Cpf_pes, If(configGerais.ConfigValidarCpfCnpjPesInativa, EnumStatus.Ambos, EnumStatus.Ativos))
                     PessoasInfo = PessoasRepos.GetInfoData()
 
                     ' Zero matches insert a new person and exactly one match updates that person.
