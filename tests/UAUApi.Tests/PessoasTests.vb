@@ -482,4 +482,10 @@ Public Class PessoasTests
         End Try
         Assert.Equal("1 55110 Importada 55110", api.Executar("SELECT CAST(COUNT(*) AS varchar) + ' ' + CAST(MAX(Cod_pes) AS varchar) + ' ' + MAX(Nome_pes) FROM Pessoas WHERE Cpf_pes = '55110551154'"))
     End Sub
+
+    ''' <summary>A phone checked against the person's own list of two is the person's own (2, PessoaAtual) also when it is not the list's last.</summary>
+    <Fact>
+    Public Sub TelefoneDaListaDaPropriaPessoaNaoSoOUltimo()
+        Assert.Equal("2", api.Postar("Pessoas/ValidarTelefonePessoa", "{""codigo_pessoa"":55130,""d_d_d"":""62"",""numero_tel"":""35513000"",""dspes_tel_json"":""[{\""PesTel\"":[{\""Ddd_tel\"":\""System.String\"",\""Fone_tel\"":\""System.String\"",\""Ram_tel\"":\""System.String\"",\""Tipo_tel\"":\""System.Byte\"",\""Principal_tel\"":\""System.Byte\""},{\""Ddd_tel\"":\""62\"",\""Fone_tel\"":\""35513000\"",\""Ram_tel\"":null,\""Tipo_tel\"":0,\""Principal_tel\"":1},{\""Ddd_tel\"":\""62\"",\""Fone_tel\"":\""35513001\"",\""Ram_tel\"":null,\""Tipo_tel\"":0,\""Principal_tel\"":0}]}]""}"))
+    End Sub
 End Class

@@ -96,6 +96,7 @@ Namespace Pessoas
                     PesTelInfo.Tipo_tel = linha("tipo_tel").ToString
                     PesTelInfo.Principal_tel = linha("principal_tel").ToString
                     RepPesTel.AddNew(PesTelInfo)
+                    RepPesTel.DefaultView.Filter = ""
                 Next
                 Dim PessoaAux As New GerPessoas
                 ' A code of zero or less uses the overload without a person code.
