@@ -64,7 +64,7 @@ Partial Public Class GerPessoas
                 .AdicionarCampo(New Campo("Cód. Município de nascimento", "CodMunicNasc_pf", pes.GetValueColumn(pes.ColumnNames.CodMunicNasc_pf)))
                 .AdicionarCampo(New Campo("Fator sanguineo", "FatorRH_pf", pes.FatorRH_pf))
                 ' Only the value 20 becomes null here. Any other value reaches the allowed list
-                ' "0;1;2;" given in ListaDeCamposPessoaFisica.
+                ' "0;1;2;3;" given in ListaDeCamposPessoaFisica.
                 If pes.GetValueColumn(pes.ColumnNames.RegCasamento_pf) = 20 Then pes.SetColumnNull(pes.ColumnNames.RegCasamento_pf)
                 .AdicionarCampo(New Campo("Regime de casamento", "RegCasamento_pf", pes.GetValueColumn(pes.ColumnNames.RegCasamento_pf)))
                 .AdicionarCampo(New Campo("Núm. certif. dispensa de incorp.", "Cdi_pf", pes.Cdi_pf))
@@ -150,7 +150,7 @@ Partial Public Class GerPessoas
             listaCam.PreencherCampo(listaCam.ListaCampo(23), New Campo(Enumeradores.TipoDoCampo.Numerico, _PesFis.Parameters.CidadeNat_pf.Size, True, True))
             listaCam.PreencherCampo(listaCam.ListaCampo(24), New Campo(Enumeradores.TipoDoCampo.Numerico, _PesFis.Parameters.CodMunicNasc_pf.Size, True, True))
             listaCam.PreencherCampo(listaCam.ListaCampo(25), New Campo(Enumeradores.TipoDoCampo.Texto, _PesFis.Parameters.FatorRH_pf.Size, True, True))
-            listaCam.PreencherCampo(listaCam.ListaCampo(26), New Campo(Enumeradores.TipoDoCampo.Numerico, _PesFis.Parameters.RegCasamento_pf.Size, True, True, "0;1;2;"))
+            listaCam.PreencherCampo(listaCam.ListaCampo(26), New Campo(Enumeradores.TipoDoCampo.Numerico, _PesFis.Parameters.RegCasamento_pf.Size, True, True, "0;1;2;3;"))
             listaCam.PreencherCampo(listaCam.ListaCampo(27), New Campo(Enumeradores.TipoDoCampo.Texto, _PesFis.Parameters.Cdi_pf.Size, True, True))
             listaCam.PreencherCampo(listaCam.ListaCampo(28), New Campo(Enumeradores.TipoDoCampo.Texto, _PesFis.Parameters.UniaoEstavel_pf.Size, True, True))
             listaCam.PreencherCampo(listaCam.ListaCampo(29), New Campo(Enumeradores.TipoDoCampo.Numerico, _PesFis.Parameters.IndicativoFiscal_pf.Size, True, True))

@@ -488,4 +488,17 @@ Public Class PessoasTests
     Public Sub TelefoneDaListaDaPropriaPessoaNaoSoOUltimo()
         Assert.Equal("2", api.Postar("Pessoas/ValidarTelefonePessoa", "{""codigo_pessoa"":55130,""d_d_d"":""62"",""numero_tel"":""35513000"",""dspes_tel_json"":""[{\""PesTel\"":[{\""Ddd_tel\"":\""System.String\"",\""Fone_tel\"":\""System.String\"",\""Ram_tel\"":\""System.String\"",\""Tipo_tel\"":\""System.Byte\"",\""Principal_tel\"":\""System.Byte\""},{\""Ddd_tel\"":\""62\"",\""Fone_tel\"":\""35513000\"",\""Ram_tel\"":null,\""Tipo_tel\"":0,\""Principal_tel\"":1},{\""Ddd_tel\"":\""62\"",\""Fone_tel\"":\""35513001\"",\""Ram_tel\"":null,\""Tipo_tel\"":0,\""Principal_tel\"":0}]}]""}"))
     End Sub
+
+    ''' <summary>A natural person married under the fourth regime (3, participação final nos aquestos) is saved with it.</summary>
+    <Fact>
+    Public Sub PessoaComRegimeDeCasamento3EGravada()
+        api.Executar("INSERT INTO Usuarios (Login_usr, Nome_usr) VALUES ('U55180', 'Cadastro 55180')")
+        api.Executar("INSERT INTO Pessoas (Cod_pes, Nome_pes) VALUES (55180, 'Base 55180')")
+        Dim texto = api.Postar("Pessoas/GravarPessoa", "{""info_pes"":{""cod_pes"":0,""nome_pes"":""Olga 55180"",""tipo_pes"":0,""cpf_pes"":""55180551889"",""status_pes"":1," &
+            """dtcad_pes"":""2024-01-10"",""usrcad_pes"":""U55180"",""atinat_pes"":0,""cadastradoprefeituragyn_pes"":false,""habilitadoriscosacado_pes"":false}," &
+            """info_pesfis"":{""cod_pf"":0,""sexo_pf"":1,""estciv_pf"":1,""regcasamento_pf"":3}}")
+
+        Assert.True(JObject.Parse(texto).Value(Of Boolean)("Sucesso"), texto)
+        Assert.Equal(3, CInt(api.Executar("SELECT RegCasamento_pf FROM PesFis INNER JOIN Pessoas ON Cod_pes = Cod_pf WHERE Nome_pes = 'Olga 55180'")))
+    End Sub
 End Class
