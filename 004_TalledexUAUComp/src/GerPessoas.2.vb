@@ -68,7 +68,7 @@ Partial Public Class GerPessoas
                 If pes.GetValueColumn(pes.ColumnNames.RegCasamento_pf) = 20 Then pes.SetColumnNull(pes.ColumnNames.RegCasamento_pf)
                 .AdicionarCampo(New Campo("Regime de casamento", "RegCasamento_pf", pes.GetValueColumn(pes.ColumnNames.RegCasamento_pf)))
                 .AdicionarCampo(New Campo("Núm. certif. dispensa de incorp.", "Cdi_pf", pes.Cdi_pf))
-                If pes.GetValueColumn(pes.ColumnNames.UniaoEstavel_pf) <= 0 Then pes.SetColumnNull(pes.ColumnNames.UniaoEstavel_pf)
+                If pes.GetValueColumn(pes.ColumnNames.UniaoEstavel_pf) = 0 Then pes.SetColumnNull(pes.ColumnNames.UniaoEstavel_pf)
                 .AdicionarCampo(New Campo("União estável", "UniaoEstavel_pf", pes.GetValueColumn(pes.ColumnNames.UniaoEstavel_pf)))
                 ' The test is strictly below zero, so 0 is kept as a value here and in
                 ' FormaTributacao_pf, unlike the <= 0 fields.

@@ -501,4 +501,17 @@ Public Class PessoasTests
         Assert.True(JObject.Parse(texto).Value(Of Boolean)("Sucesso"), texto)
         Assert.Equal(3, CInt(api.Executar("SELECT RegCasamento_pf FROM PesFis INNER JOIN Pessoas ON Cod_pes = Cod_pf WHERE Nome_pes = 'Olga 55180'")))
     End Sub
+
+    ''' <summary>A natural person sent in a stable union (uniaoestavel_pf true) is saved with the flag set.</summary>
+    <Fact>
+    Public Sub PessoaEmUniaoEstavelEGravadaComOIndicador()
+        api.Executar("INSERT INTO Usuarios (Login_usr, Nome_usr) VALUES ('U55200', 'Cadastro 55200')")
+        api.Executar("INSERT INTO Pessoas (Cod_pes, Nome_pes) VALUES (55200, 'Base 55200')")
+        Dim texto = api.Postar("Pessoas/GravarPessoa", "{""info_pes"":{""cod_pes"":0,""nome_pes"":""Ana 55200"",""tipo_pes"":0,""cpf_pes"":""55200552036"",""status_pes"":1," &
+            """dtcad_pes"":""2024-01-10"",""usrcad_pes"":""U55200"",""atinat_pes"":0,""cadastradoprefeituragyn_pes"":false,""habilitadoriscosacado_pes"":false}," &
+            """info_pesfis"":{""cod_pf"":0,""sexo_pf"":1,""estciv_pf"":1,""uniaoestavel_pf"":true}}")
+
+        Assert.True(JObject.Parse(texto).Value(Of Boolean)("Sucesso"), texto)
+        Assert.Equal(1, CInt(api.Executar("SELECT CAST(UniaoEstavel_pf AS INT) FROM PesFis INNER JOIN Pessoas ON Cod_pes = Cod_pf WHERE Nome_pes = 'Ana 55200'")))
+    End Sub
 End Class
