@@ -28,9 +28,7 @@ Partial Public Class GerPessoas
 
 			Select Case pesDoc.Tipo_Doc
 			  Case 4, 5
-				' Types 4 and 5 must hold only digits. An empty value skips this check, so a blank
-				' registration gives just the message from the required check below, not this one
-				' too.
+				' Types 4 and 5 must hold only digits. An empty value skips this check.
 				If Not String.IsNullOrEmpty(pesDoc.Registro_Doc) AndAlso Not _reg.IsMatch(pesDoc.Registro_Doc, 0) Then	'Validar somente números aqui
 					_resultadoExecucao.Sucesso = False
 					_resultadoExecucao.AddMensagem("Não é permitido o uso de letras e caracteres especiais no registro deste documento, somente números!")
