@@ -2246,14 +2246,13 @@ Public Class GerQuestionario
                 'Grava pergutas se houver
                 If quest.Perguntas_Quest.Count >= 0 Then
 
-                    ' For an existing header, the stored creator, creation date and application
-                    ' date replace the ones on quest.
+                    ' For an existing header, the stored creator and creation date replace the ones
+                    ' on quest; the application date sent is the one saved.
                     oQuestionario = ConsultarQuestionarioPorChave(quest.NumForm_Quest, quest.Identificador_Quest)
                     If oQuestionario.RowCount > 0 Then
                         quest.Novo_Quest = False
                         quest.UsrCad_Quest = oQuestionario.UsrCad_Quest
                         quest.DataCad_Quest = oQuestionario.DataCad_Quest
-                        quest.DataAplica_Quest = oQuestionario.DataAplica_Quest
                     End If
 
                     ' New questionnaires are stamped with the current user and today's date.

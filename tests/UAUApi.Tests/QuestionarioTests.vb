@@ -29,6 +29,16 @@ Public Class QuestionarioTests
         Assert.Equal(2D, CDec(api.Executar("SELECT Peso_Resp FROM RespostasQuest WHERE IdentQuest_Resp = 'Q3001' AND NumValResp_Resp = 1")))
     End Sub
 
+    ''' <summary>A stored questionnaire saved again with another application date is stored with that date, keeping its creator.</summary>
+    <Fact>
+    Public Sub QuestionarioGravadoDeNovoGuardaADataDeAplicacaoEnviada()
+        api.Executar("INSERT INTO Questionario (NumForm_Quest, DataCad_Quest, UsrCad_Quest, Identificador_Quest, DataAplica_Quest) VALUES (32750, '2024-05-02', 'ANA', 'Q32750', '2024-05-02')")
+
+        api.Postar("Questionario/GravarQuestionario", JsonConvert.SerializeObject(New With {.ehnova_resposta = False, .quest = New With {.NumForm_Quest = 32750,
+            .Identificador_Quest = "Q32750", .DataAplica_Quest = "2024-05-10", .UsuarioAtual = "BIA", .ConstanteChave = "Q32750", .Perguntas_Quest = New Object() {}}}))
+        Assert.Equal("2024-05-10 ANA", CStr(api.Executar("SELECT CONVERT(VARCHAR(10), DataAplica_Quest, 120) + ' ' + UsrCad_Quest FROM Questionario WHERE NumForm_Quest = 32750")))
+    End Sub
+
     ''' <summary>Removing a questionnaire's answers deletes all of them and leaves those of another questionnaire.</summary>
     <Fact>
     Public Sub RespostasDoQuestionarioRemovidas()
