@@ -1452,7 +1452,6 @@ Public Class GerLancamentoFiscalImp
                         lancSoc.NumSeq_ls = contaLancFisc
                     Else
                         lancSoc.SetColumnNull(lancSoc.ColumnNames.NumSeq_ls)
-                        lancSoc.NumSeq_ls = 0
                     End If
                     lancSoc.Acao_ls = lancamento.ACAO.ToString()
                     lancSoc.Ano_ls = DateAndTime.Year(CDate(lancamento.Data))

@@ -123,4 +123,21 @@ Public Class FiscalTests
         Assert.Equal("false *** Usuário não tem permissão na(s) empresa(s) investida(s) 0,32760,32761. ***", campos("sucesso") & " " & campos("mensagem").Trim())
         Assert.Equal(0, CInt(api.Executar("SELECT COUNT(*) FROM LancFiscal WHERE Empresa_lf = 32759")))
     End Sub
+
+    ''' <summary>A corporate opening entry (type 2, on 1 January) is written without a sequence number, as a fiscal one is.</summary>
+    <Fact>
+    Public Sub LancamentoSocietarioDeAberturaSemSequencia()
+        api.Permitir("CLIMPDADOS")
+        api.Executar("INSERT INTO Empresas (Codigo_emp, Desc_emp) VALUES (32754, 'Contabil 32754')")
+        api.Executar("INSERT INTO Obras (Empresa_obr, Cod_obr, Descr_obr) VALUES (32754, 'LF54', 'Sede')")
+        api.Executar("INSERT INTO ObrUsr (Emp_uo, Obr_uo, Usr_uo) VALUES (32754, 'LF54', '')")
+        api.Executar("INSERT INTO MascaraGeralEmpresa (Empresa_mge, Ano_mge, NumMsc_mge) VALUES (32754, 2024, 32754)")
+        api.Executar("INSERT INTO PlanoContas (NumMsc_plc, Ano_plc, Conta_plc, ResCnt_plc, Desc_plc) VALUES (32754, 2024, '1.1.50000', '0', 'Caixa')")
+        Dim xml = "<Lancamentos xmlns=""http://www.erp.example""><LancamentoSocietario><Empresa>32754</Empresa><Data>2024-01-01</Data><Valor>80</Valor><Conta>1.1.50000</Conta>" &
+            "<Acao>D</Acao><Historico>Abertura 50000</Historico><Obra>LF54</Obra><NumSequencia>1</NumSequencia><ContaContraPartida/><TipoLancamento>2</TipoLancamento></LancamentoSocietario></Lancamentos>"
+
+        api.Postar("Fiscal/ImportarLancamentosContabeis", Newtonsoft.Json.JsonConvert.SerializeObject(New With {.dadoslacamentos_xml = xml}))
+
+        Assert.Equal("2 nula", CStr(api.Executar("SELECT CAST(Tipo_ls AS VARCHAR) + ' ' + COALESCE(CAST(NumSeq_ls AS VARCHAR), 'nula') FROM LancSocietario WHERE Empresa_ls = 32754")))
+    End Sub
 End Class
