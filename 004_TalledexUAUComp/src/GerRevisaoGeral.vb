@@ -193,7 +193,7 @@ Public Class GerRevisaoGeral
                     resultado.AddMensagem("O campo 'antecipação por utilização' deve ser informado. Verifique!")
                 End If
 
-                resultado.Sucesso = True
+                resultado.Sucesso = resultado.QuantidadeMensagens = 0
 
             End With
 

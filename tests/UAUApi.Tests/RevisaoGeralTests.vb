@@ -19,6 +19,13 @@ Public Class RevisaoGeralTests
         Assert.Equal("Revisao 8000 km", CStr(api.Executar($"SELECT Descricao_RevGer FROM RevisaoGeral WHERE Codigo_RevGer = {codigo}")))
     End Sub
 
+    ''' <summary>A revision with no usage frequency is told so and not saved.</summary>
+    <Fact>
+    Public Sub RevisaoSemFrequenciaNaoEGravada()
+        Assert.Equal("0", api.Postar("RevisaoGeral/GravarRevisaoGeral", "{""tipo_operacao"":8,""dados_revisao"":{""descricao_revger"":""Revisao 55300"",""antutilizacao_revger"":500,""dataalt_revger"":""2024-03-01"",""usralt_revger"":""U55300""}}"))
+        Assert.Equal(0, CInt(api.Executar("SELECT COUNT(*) FROM RevisaoGeral WHERE Descricao_RevGer = 'Revisao 55300'")))
+    End Sub
+
     ''' <summary>
     ''' Saving a revision's items replaces those it had; it can't be deleted while it has items, and is once they are
     ''' saved as none.
