@@ -324,9 +324,11 @@ Public Class GerDiarioEquipamento
             Dim oRet As New ResultadoExecucao
             Dim msg As String = String.Empty
             oRet.Sucesso = True
-            ' A new entry (sequence 0) follows the equipment's last one, as GerarProximoHodometroInicial reads it.
-            Dim infoDadosAnterior As UAU.Repositorio.DiarioEquipamentoInfo = ConsultarDadosPorCodigoESequencia(infoDados.NumPatEqu_DiaEqu, If(infoDados.NumSeq_DiaEqu = 0, GerarProximoCodigo(infoDados.NumPatEqu_DiaEqu), infoDados.NumSeq_DiaEqu) - 1).GetInfoData
-            If Not infoDadosAnterior.IsColumnNull("HorimetroRetorno_DiaEqu") Then
+            ' A new entry (sequence 0) follows the equipment's last one, as GerarProximoHodometroInicial reads it;
+            ' the first entry has no previous one (sequence 0 would read all the entries).
+            Dim sequenciaAnterior As Integer = If(infoDados.NumSeq_DiaEqu = 0, GerarProximoCodigo(infoDados.NumPatEqu_DiaEqu), infoDados.NumSeq_DiaEqu) - 1
+            Dim infoDadosAnterior As UAU.Repositorio.DiarioEquipamentoInfo = ConsultarDadosPorCodigoESequencia(infoDados.NumPatEqu_DiaEqu, sequenciaAnterior).GetInfoData
+            If sequenciaAnterior > 0 AndAlso Not infoDadosAnterior.IsColumnNull("HorimetroRetorno_DiaEqu") Then
                 ' The departure reading may not fall below the previous entry's arrival. For
                 ' example, previous arrival 12300 and departure 12250 is rejected. A previous
                 ' entry without an arrival reading skips the check.

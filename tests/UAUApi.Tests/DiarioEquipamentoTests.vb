@@ -104,4 +104,18 @@ Public Class DiarioEquipamentoTests
         Assert.Equal("0", sequencia)
         Assert.Equal(2, CInt(api.Executar("SELECT COUNT(*) FROM DiarioEquipamento WHERE NumPatEqu_DiaEqu = 66000")))
     End Sub
+
+    ''' <summary>The equipment's first entry, which has no previous one, is altered though it leaves below its own arrival.</summary>
+    <Fact>
+    Public Sub PrimeiraEntradaAlteradaSemAnterior()
+        api.Permitir("PTAPONTAMENTODIARIO")
+        Equipamento(55400, 32756, "DE554")
+        api.Executar("INSERT INTO DiarioEquipamento (NumPatEqu_DiaEqu, NumSeq_DiaEqu, DataSaida_DiaEqu, HorimetroSaida_DiaEqu, DataRetorno_DiaEqu, HorimetroRetorno_DiaEqu, CodOperador_DiaEqu) VALUES " &
+            "(55400, 1, '2024-03-01 08:00', 100, '2024-03-01 17:00', 150, 55400)")
+
+        api.Postar("DiarioEquipamento/GravarDados", "{""usuario_logado"":"""",""info_dados"":{""NumPatEqu_DiaEqu"":55400,""NumSeq_DiaEqu"":1,""DataSaida_DiaEqu"":""2024-03-01T08:00:00""," &
+            """HorimetroSaida_DiaEqu"":100,""DataRetorno_DiaEqu"":""2024-03-01T17:00:00"",""HorimetroRetorno_DiaEqu"":150,""Origem_DiaEqu"":""Patio"",""DescServ_DiaEqu"":""Revisado""," &
+            """CodOperador_DiaEqu"":55400,""EmpObrLotacao_DiaEqu"":32756,""CodObrLotacao_DiaEqu"":""DE554"",""UsrCad_DiaEqu"":""ANA"",""DataCad_DiaEqu"":""2024-03-01""}}")
+        Assert.Equal("Revisado", CStr(api.Executar("SELECT DescServ_DiaEqu FROM DiarioEquipamento WHERE NumPatEqu_DiaEqu = 55400")))
+    End Sub
 End Class
