@@ -199,6 +199,26 @@ Public Class AcompContratosTests
     End Sub
 
     ''' <summary>
+    ''' A follow-up the save refuses (its contract is not approved) is answered as refused, with its reason, and nothing is
+    ''' written.
+    ''' </summary>
+    <Fact>
+    Public Sub AcompanhamentoDeContratoNaoAprovadoERecusado()
+        api.Permitir("OBACCONT")
+        api.Executar("INSERT INTO Empresas (Codigo_emp, Desc_emp) SELECT 32761, 'Empresa 32761' WHERE NOT EXISTS (SELECT 1 FROM Empresas WHERE Codigo_emp = 32761)")
+        api.Executar("INSERT INTO Obras (Empresa_obr, Cod_obr, Descr_obr) VALUES (32761, 'AC61', 'Torre 32761')")
+        api.Executar("INSERT INTO Contratos (Empresa_cont, Cod_cont, Obra_cont, DtInicio_cont, DtFim_cont, Situacao_cont, Status_cont) VALUES (32761, 61000, 'AC61', '2024-01-01', '2099-12-31', 0, 0)")
+        api.Executar("INSERT INTO ItensContrato (Empresa_itens, Contrato_itens, Item_itens, Serv_itens, Qtde_itens, Preco_itens) VALUES (32761, 61000, 1, 'S61', 100, 50)")
+        Dim resposta = api.Cliente.PostAsync("api/v1/AcompContratos/GravarAcompanhamentoContrato", New StringContent("{""acomp_exec_contrato"":{""QtdeAcomp_aec"":5,""TipoTotalizacao_aec"":1," &
+            """Empresa_aec"":32761,""Contrato_aec"":61000,""Item_aec"":1,""Serv_aec"":""S61"",""Sequencia_aec"":"""",""CodItem_aec"":"""",""Porc_aec"":5,""DtInicio_aec"":""2024-03-01"",""DtFim_aec"":""2024-03-01"",""Status_aec"":0}," &
+            """casadec_cont"":{""Qtde"":2,""Preco"":2,""Total"":2},""casadec_geral"":{""Qtde"":2,""Preco"":2,""Total"":2},""obra"":""AC61"",""empresa_ativa"":32761}", Text.Encoding.UTF8, "application/json")).Result
+
+        Assert.Equal(Net.HttpStatusCode.BadRequest, resposta.StatusCode)
+        Assert.Contains("o contrato 61000 não está aprovado", resposta.Content.ReadAsStringAsync().Result)
+        Assert.Equal(0, CInt(api.Executar("SELECT COUNT(*) FROM AcompExecContrato WHERE Empresa_aec = 32761")))
+    End Sub
+
+    ''' <summary>
     ''' A contract's follow-up is not deleted while it has an attachment, when its status changed since it was read, nor at
     ''' status 2 while its measurement exists; each refusal is answered and the follow-ups stay.
     ''' </summary>

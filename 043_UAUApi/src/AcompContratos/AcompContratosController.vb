@@ -741,9 +741,9 @@ Public Class AcompContratosController
                     casadec_geral = Utilitarios.ConvertModelOrInfo(Of Talledex.UAU.Comp.CasaDecimal)(request.casadec_geral)
                 End If
 
-                validadeAcomp.MensValidacao = oGerAcompExecContrato.GravarListaDeAcompanhamentoDeExecucaoDeContrato(acompanhamentos, casadec_cont, casadec_geral, request.obra, request.mes_pl, False,
-                    request.empresa_ativa, usuarioAutenticado, objacomps, objBoletimMedicao, False, True).MensValidacao
-                resultadoExecucao.Sucesso = True
+                validadeAcomp = oGerAcompExecContrato.GravarListaDeAcompanhamentoDeExecucaoDeContrato(acompanhamentos, casadec_cont, casadec_geral, request.obra, request.mes_pl, False,
+                    request.empresa_ativa, usuarioAutenticado, objacomps, objBoletimMedicao, False, True)
+                resultadoExecucao.Sucesso = validadeAcomp.AcompValido
                 resultadoExecucao.Mensagem = validadeAcomp.MensValidacao
                 Return resultadoExecucao
             End Using
