@@ -1064,7 +1064,7 @@ Namespace ExtratoDoCliente
                     Return ResponseHandler.BadRequest($"Para usar os parâmetro de tipos de parcelas que não serão mostradas [tipos_parc], deverá separar os tipos por aspas simples [{Chr(39)}].", "")
                 End If
 
-                If LCase(gerConfUau.ConsultarConfigGerais("ConfGeral", "WRestringirRelatVendaManutencao", "-1").Equals("sim")) Then
+                If LCase(gerConfUau.ConsultarConfigGerais("ConfGeral", "WRestringirRelatVendaManutencao", "-1")).Equals("sim") Then
                     If gerenciadorVenda.VendaHistPendente(parmsVendaHistPendente).Pendente Then
                         Return ResponseHandler.BadRequest($"Não foi possível consultar o demonstrativo de pagamento da venda {parmsVendaHistPendente.NumeroVenda} na empresa {parmsVendaHistPendente.Empresa} e obra {parmsVendaHistPendente.Obra} pois esta possui renegociação pendente.", "")
                     End If
