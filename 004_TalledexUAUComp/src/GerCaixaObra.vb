@@ -123,7 +123,7 @@ Public Class GerCaixaObra : Implements IDisposable
         ' The query filters only by supplier, company and project, and the period is applied row
         ' by row below, so every entry of that supplier on that project is read even when few fall
         ' inside the period.
-        Dim SQL As String = "SELECT Qtde_Cx, Preco_Cx, DataPgto_Cx FROM caixaObra WHERE CodPes_Cx = " & codFornecedor & " AND Empresa_Cx = " & codEmpresa & " AND CodObr_Cx = '" & Replace(codObra, "'", "''") & "'"
+        Dim SQL As String = "SELECT Qtde_Cx, Preco_Cx, DataPgto_Cx, Tipo_Cx FROM caixaObra WHERE CodPes_Cx = " & codFornecedor & " AND Empresa_Cx = " & codEmpresa & " AND CodObr_Cx = '" & Replace(codObra, "'", "''") & "'"
         Recordset = oCaixaObra.ExecuteSql(SQL, Nothing, UAUADODB.CommandTypeEnum.adCmdText, 0)
 
         While Not Recordset.EOF
@@ -131,12 +131,12 @@ Public Class GerCaixaObra : Implements IDisposable
             ' date.
             dataCaixaObra = CDate(Recordset.Fields("DataPgto_Cx").Value)
             ' Both bounds are inclusive, and the comparison includes the time part of each date.
-            ' Entries of 2 × 10.50 and 3 × 4.00 inside the period and one outside give 33.00. No
-            ' rows gives 0.
+            ' Credits (type "C") add and other entries subtract: credits of 2 × 10.50 and 3 × 4.00
+            ' inside the period, one outside, give 33.00. No rows gives 0.
             If (dataCaixaObra >= periodoInicio) And (dataCaixaObra <= periodoFim) Then
                 ' The products are summed unrounded, while the statement query rounds each total
                 ' to two decimals, so the two sums can differ by cents.
-                SaldoFornecedor += Recordset.Fields("Qtde_Cx").Value * Recordset.Fields("Preco_Cx").Value
+                SaldoFornecedor += Recordset.Fields("Qtde_Cx").Value * Recordset.Fields("Preco_Cx").Value * If(Recordset.Fields("Tipo_Cx").Value.ToString() = "C", 1, -1)
             End If
             Recordset.MoveNext()
         End While
