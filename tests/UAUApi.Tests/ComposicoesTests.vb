@@ -122,13 +122,13 @@ Public Class ComposicoesTests
         Assert.Equal({"C23012 Laje 23012"}, composicoes.Select(Function(c) $"{c("Cod_comp")} {c("Descr_comp")}"))
     End Sub
 
-    ''' <summary>The compositions whose description holds the word sent between others.</summary>
+    ''' <summary>The compositions whose description holds the word sent, also at its start.</summary>
     <Fact>
     Public Sub ComposicoesPorPalavraDaDescricao()
         InserirComposicoes("'C23021', 'Muro de arrimo 23021'", "'C23022', 'Muro de divisa 23022'", "'C23023', 'Arrimo 23023'")
 
         Dim composicoes = Newtonsoft.Json.Linq.JArray.Parse(api.Postar("Composicoes/ConsultarComposicoesPorDescricao", "{""descricao"":""arrimo""}")).Skip(1)
-        Assert.Equal({"C23021"}, composicoes.Select(Function(c) CStr(c("Cod_comp"))))
+        Assert.Equal({"C23021", "C23023"}, composicoes.Select(Function(c) CStr(c("Cod_comp"))).OrderBy(Function(c) c))
     End Sub
 
     ''' <summary>Every composition stored comes back.</summary>
