@@ -1383,6 +1383,7 @@ Public Class GerAtendimento
                 .Joins.Add("UnidadeProprietario", JoinParameter.enumJoinType.InnerJoin)
                 .Joins("UnidadeProprietario").AddJoinCondition(.Joins("UnidadePer"), Repositorio.UnidadePer.Parameters.Prod_unid, WhereParameter.Operand.Igual).JoinColumn = Repositorio.UnidadeProprietario.ColumnNames.Prod_unp
                 .Joins("UnidadeProprietario").AddJoinCondition(.Joins("UnidadePer"), Repositorio.UnidadePer.Parameters.NumPer_unid, WhereParameter.Operand.Igual).JoinColumn = Repositorio.UnidadeProprietario.ColumnNames.NumPer_unp
+                .Joins("UnidadeProprietario").AddJoinCondition(.Joins("UnidadePer"), Repositorio.UnidadePer.Parameters.Empresa_unid, WhereParameter.Operand.Igual).JoinColumn = Repositorio.UnidadeProprietario.ColumnNames.Empresa_unp
 
                 Dim pessoa As New Repositorio.Pessoas()
 
@@ -1520,6 +1521,7 @@ Public Class GerAtendimento
                 .Joins.Add("UnidadeProprietario", JoinParameter.enumJoinType.InnerJoin)
                 .Joins("UnidadeProprietario").AddJoinCondition(.Joins("UnidadePer"), Repositorio.UnidadePer.Parameters.Prod_unid, WhereParameter.Operand.Igual).JoinColumn = Repositorio.UnidadeProprietario.ColumnNames.Prod_unp
                 .Joins("UnidadeProprietario").AddJoinCondition(.Joins("UnidadePer"), Repositorio.UnidadePer.Parameters.NumPer_unid, WhereParameter.Operand.Igual).JoinColumn = Repositorio.UnidadeProprietario.ColumnNames.NumPer_unp
+                .Joins("UnidadeProprietario").AddJoinCondition(.Joins("UnidadePer"), Repositorio.UnidadePer.Parameters.Empresa_unid, WhereParameter.Operand.Igual).JoinColumn = Repositorio.UnidadeProprietario.ColumnNames.Empresa_unp
 
                 Dim Pessoas As New Repositorio.Pessoas
                 .Joins.Add("Pessoas", JoinParameter.enumJoinType.InnerJoin)

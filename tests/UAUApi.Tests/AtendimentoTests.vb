@@ -259,6 +259,25 @@ Public Class AtendimentoTests
         Assert.Equal("CS-01 null", linhas("ConsultarUnidadesDoEmpreendimentoCliente", "{""cod_pessoa"":14004,""empresa"":14004,""obra"":""E14B""}", {"Identificador_unid", "Num_CVen"}))
     End Sub
 
+    ''' <summary>A unit's owner is the owner of that company's unit: the client owning product 62100 number 1 of company 32759 is not shown the unit of the same product and number of company 32761.</summary>
+    <Fact>
+    Public Sub ProprietarioDaUnidadeDeOutraEmpresa()
+        api.Executar("INSERT INTO Pessoas (Cod_pes, Nome_pes) VALUES (62100, 'Dono 62100')")
+        api.Executar("INSERT INTO Empresas (Codigo_emp, Desc_emp) SELECT 32759, 'Empresa 32759' WHERE NOT EXISTS (SELECT 1 FROM Empresas WHERE Codigo_emp = 32759)")
+        api.Executar("INSERT INTO Empresas (Codigo_emp, Desc_emp) SELECT 32761, 'Empresa 32761' WHERE NOT EXISTS (SELECT 1 FROM Empresas WHERE Codigo_emp = 32761)")
+        api.Executar("INSERT INTO Obras (Empresa_obr, Cod_obr, Descr_obr) VALUES (32759, 'H62A', 'Obra H62A'), (32761, 'H62B', 'Obra H62B')")
+        api.Executar("INSERT INTO PrdSrv (NumProd_psc, Descricao_psc) VALUES (62100, 'Sala 62100')")
+        api.Executar("INSERT INTO UnidadePer (Empresa_unid, Prod_unid, NumPer_unid, Obra_unid, Vendido_unid, Identificador_unid) VALUES (32759, 62100, 1, 'H62A', 0, 'SL-A'), (32761, 62100, 1, 'H62B', 0, 'SL-B')")
+        api.Executar("INSERT INTO UnidadeProprietario (Empresa_unp, Prod_unp, NumPer_unp, CodPes_unp) VALUES (32759, 62100, 1, 62100)")
+
+        Try ' company 32759 goes at the end, as FiscalTests inserts it plainly
+            Assert.Equal("32759|H62A", String.Join("|", JArray.Parse(api.Postar("Atendimento/ConsultarEmpreendimentosCliente", "{""cod_pessoa"":62100}"))(0)("MyTable").Skip(1).Select(Function(l) CStr(l("EmpObra")))))
+            Assert.Empty(JArray.Parse(api.Postar("Atendimento/ConsultarUnidadesDoEmpreendimentoCliente", "{""cod_pessoa"":62100,""empresa"":32761,""obra"":""H62B""}"))(0)("MyTable").Skip(1))
+        Finally
+            api.Executar("DELETE FROM Empresas WHERE Codigo_emp = 32759")
+        End Try
+    End Sub
+
     ''' <summary>By category: ConsultarAtendimentoPorPessoaComentario lists the tickets of the categories given opened within the period, with the person's name; ConsultarCategoriaAtendimentoWeb lists the web's categories registered for a type of ticket; ConsultarCategDeComentAtivas lists the active categories.</summary>
     <Fact>
     Public Sub ConsultasPorCategoria()
