@@ -9,6 +9,16 @@ Public Class PessoasTests
         Me.api = api
     End Sub
 
+    ''' <summary>
+    ''' Posts a new natural person to Pessoas/GravarPessoa, registered by usuario on 2024-01-10: pf holds the fields of info_pesfis
+    ''' after cod_pf and sexo_pf, extraPes more fields of info_pes and resto the parts after info_pesfis.
+    ''' </summary>
+    Private Function GravarPessoaFisica(nome As String, cpf As String, usuario As String, pf As String, Optional extraPes As String = "", Optional resto As String = "") As String
+        Return api.Postar("Pessoas/GravarPessoa", "{""info_pes"":{""cod_pes"":0,""nome_pes"":""" & nome & """,""tipo_pes"":0,""cpf_pes"":""" & cpf & """,""status_pes"":1," & extraPes &
+            """dtcad_pes"":""2024-01-10"",""usrcad_pes"":""" & usuario & """,""atinat_pes"":0,""cadastradoprefeituragyn_pes"":false,""habilitadoriscosacado_pes"":false}," &
+            """info_pesfis"":{""cod_pf"":0,""sexo_pf"":1," & pf & "}" & resto & "}")
+    End Function
+
     ''' <summary>The quick search finds the people whose name (or e-mail, document, address) holds the term; the LGPD audit logs each one shown, once, as consulted (0) in the API's people context (500).</summary>
     <Fact>
     Public Sub BuscaRapidaTrazAsPessoasCujoNomeContemOTermo()
@@ -361,9 +371,7 @@ Public Class PessoasTests
     Public Sub NaturalidadeNaoCadastradaERecusada()
         api.Executar("INSERT INTO Usuarios (Login_usr, Nome_usr) VALUES ('U45003', 'Cadastro 45003')")
         api.Executar("INSERT INTO Pessoas (Cod_pes, Nome_pes) VALUES (45003, 'Base 45003')")
-        Dim texto = api.Postar("Pessoas/GravarPessoa", "{""info_pes"":{""cod_pes"":0,""nome_pes"":""Iara 45003"",""tipo_pes"":0,""cpf_pes"":""45003450001"",""status_pes"":1," &
-            """dtcad_pes"":""2024-01-10"",""usrcad_pes"":""U45003"",""atinat_pes"":0,""cadastradoprefeituragyn_pes"":false,""habilitadoriscosacado_pes"":false}," &
-            """info_pesfis"":{""cod_pf"":0,""sexo_pf"":1,""estciv_pf"":0,""naturalid_pf"":""Vila 45003"",""ufnasc_pf"":""GO""}}")
+        Dim texto = GravarPessoaFisica("Iara 45003", "45003450001", "U45003", """estciv_pf"":0,""naturalid_pf"":""Vila 45003"",""ufnasc_pf"":""GO""")
 
         Assert.False(JObject.Parse(texto).Value(Of Boolean)("Sucesso"), texto)
         Assert.Equal(0, CInt(api.Executar("SELECT COUNT(*) FROM Pessoas WHERE Nome_pes = 'Iara 45003'")))
@@ -444,9 +452,7 @@ Public Class PessoasTests
     Public Sub LoginDoPortalDe15CaracteresDeOutraPessoaERecusado()
         api.Executar("INSERT INTO Usuarios (Login_usr, Nome_usr) VALUES ('U50090', 'Cadastro 50090')")
         api.Executar("INSERT INTO Pessoas (Cod_pes, Nome_pes, Tipo_pes, Login_pes) VALUES (50090, 'Ivo 50090', 0, 'portal500900000')")
-        Dim texto = api.Postar("Pessoas/GravarPessoa", "{""info_pes"":{""cod_pes"":0,""nome_pes"":""Iara 50091"",""tipo_pes"":0,""cpf_pes"":""50050050133"",""status_pes"":1," &
-            """login_pes"":""portal500900000"",""senha_pes"":""123456"",""dtcad_pes"":""2024-01-10"",""usrcad_pes"":""U50090"",""atinat_pes"":0,""cadastradoprefeituragyn_pes"":false,""habilitadoriscosacado_pes"":false}," &
-            """info_pesfis"":{""cod_pf"":0,""sexo_pf"":1,""estciv_pf"":0}}")
+        Dim texto = GravarPessoaFisica("Iara 50091", "50050050133", "U50090", """estciv_pf"":0", extraPes:="""login_pes"":""portal500900000"",""senha_pes"":""123456"",")
 
         Assert.Contains("O Login informado está sendo utilizado por outra pessoa", texto)
         Assert.Equal(0, CInt(api.Executar("SELECT COUNT(*) FROM Pessoas WHERE Nome_pes = 'Iara 50091'")))
@@ -457,9 +463,7 @@ Public Class PessoasTests
     Public Sub RegistroDoRgAcimaDe25CaracteresERecusado()
         api.Executar("INSERT INTO Usuarios (Login_usr, Nome_usr) VALUES ('U55100', 'Cadastro 55100')")
         api.Executar("INSERT INTO Pessoas (Cod_pes, Nome_pes) VALUES (55100, 'Base 55100')")
-        Dim texto = api.Postar("Pessoas/GravarPessoa", "{""info_pes"":{""cod_pes"":0,""nome_pes"":""Rita 55100"",""tipo_pes"":0,""cpf_pes"":""55100551038"",""status_pes"":1," &
-            """dtcad_pes"":""2024-01-10"",""usrcad_pes"":""U55100"",""atinat_pes"":0,""cadastradoprefeituragyn_pes"":false,""habilitadoriscosacado_pes"":false}," &
-            """info_pesfis"":{""cod_pf"":0,""sexo_pf"":1,""estciv_pf"":0},""infopes_doc"":{""codpes_doc"":0,""tipo_doc"":1,""dataalt_doc"":""2024-01-10"",""registro_doc"":""551005510055100551005510055100""}}")
+        Dim texto = GravarPessoaFisica("Rita 55100", "55100551038", "U55100", """estciv_pf"":0", resto:=",""infopes_doc"":{""codpes_doc"":0,""tipo_doc"":1,""dataalt_doc"":""2024-01-10"",""registro_doc"":""551005510055100551005510055100""}")
 
         Assert.Contains("O campo [Registro] do documento está com o tamanho acima do permitido: 25 | atual: 30.", texto)
         Assert.Equal(0, CInt(api.Executar("SELECT COUNT(*) FROM Pessoas WHERE Nome_pes = 'Rita 55100'")))
@@ -494,9 +498,7 @@ Public Class PessoasTests
     Public Sub PessoaComRegimeDeCasamento3EGravada()
         api.Executar("INSERT INTO Usuarios (Login_usr, Nome_usr) VALUES ('U55180', 'Cadastro 55180')")
         api.Executar("INSERT INTO Pessoas (Cod_pes, Nome_pes) VALUES (55180, 'Base 55180')")
-        Dim texto = api.Postar("Pessoas/GravarPessoa", "{""info_pes"":{""cod_pes"":0,""nome_pes"":""Olga 55180"",""tipo_pes"":0,""cpf_pes"":""55180551889"",""status_pes"":1," &
-            """dtcad_pes"":""2024-01-10"",""usrcad_pes"":""U55180"",""atinat_pes"":0,""cadastradoprefeituragyn_pes"":false,""habilitadoriscosacado_pes"":false}," &
-            """info_pesfis"":{""cod_pf"":0,""sexo_pf"":1,""estciv_pf"":1,""regcasamento_pf"":3}}")
+        Dim texto = GravarPessoaFisica("Olga 55180", "55180551889", "U55180", """estciv_pf"":1,""regcasamento_pf"":3")
 
         Assert.True(JObject.Parse(texto).Value(Of Boolean)("Sucesso"), texto)
         Assert.Equal(3, CInt(api.Executar("SELECT RegCasamento_pf FROM PesFis INNER JOIN Pessoas ON Cod_pes = Cod_pf WHERE Nome_pes = 'Olga 55180'")))
@@ -507,9 +509,7 @@ Public Class PessoasTests
     Public Sub PessoaEmUniaoEstavelEGravadaComOIndicador()
         api.Executar("INSERT INTO Usuarios (Login_usr, Nome_usr) VALUES ('U55200', 'Cadastro 55200')")
         api.Executar("INSERT INTO Pessoas (Cod_pes, Nome_pes) VALUES (55200, 'Base 55200')")
-        Dim texto = api.Postar("Pessoas/GravarPessoa", "{""info_pes"":{""cod_pes"":0,""nome_pes"":""Ana 55200"",""tipo_pes"":0,""cpf_pes"":""55200552036"",""status_pes"":1," &
-            """dtcad_pes"":""2024-01-10"",""usrcad_pes"":""U55200"",""atinat_pes"":0,""cadastradoprefeituragyn_pes"":false,""habilitadoriscosacado_pes"":false}," &
-            """info_pesfis"":{""cod_pf"":0,""sexo_pf"":1,""estciv_pf"":1,""uniaoestavel_pf"":true}}")
+        Dim texto = GravarPessoaFisica("Ana 55200", "55200552036", "U55200", """estciv_pf"":1,""uniaoestavel_pf"":true")
 
         Assert.True(JObject.Parse(texto).Value(Of Boolean)("Sucesso"), texto)
         Assert.Equal(1, CInt(api.Executar("SELECT CAST(UniaoEstavel_pf AS INT) FROM PesFis INNER JOIN Pessoas ON Cod_pes = Cod_pf WHERE Nome_pes = 'Ana 55200'")))
