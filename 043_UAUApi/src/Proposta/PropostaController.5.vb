@@ -275,13 +275,13 @@ Namespace Proposta
                     PropostaInfo.SetColumnNull(PropostaInfo.ColumnNames.DataIniContrato_pven)
                 Else
                     PropostaInfo.DataIniContrato_pven = proposta.dataIniContrato
-                    FormatDateTime(PropostaInfo.DataIniContrato_pven, DateFormat.ShortDate)
+                    PropostaInfo.DataIniContrato_pven = FormatDateTime(PropostaInfo.DataIniContrato_pven, DateFormat.ShortDate)
                 End If
                 If proposta.dataFimContrato.Equals(Nothing) Then
                     PropostaInfo.SetColumnNull(PropostaInfo.ColumnNames.DataFimContrato_pven)
                 Else
                     PropostaInfo.DataFimContrato_pven = proposta.dataFimContrato
-                    FormatDateTime(PropostaInfo.DataFimContrato_pven, DateFormat.ShortDate)
+                    PropostaInfo.DataFimContrato_pven = FormatDateTime(PropostaInfo.DataFimContrato_pven, DateFormat.ShortDate)
                 End If
                 PropostaInfo.HistLanc_pven = proposta.hitoricoLancamento
                 PropostaInfo.HistLancRec_pven = proposta.historicoParcRecebidas
