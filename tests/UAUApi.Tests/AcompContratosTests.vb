@@ -175,6 +175,20 @@ Public Class AcompContratosTests
         Assert.Equal("""F14""", api.Postar("AcompContratos/BuscarObraFiscal", "{""r_emp"":14006,""obra"":""W14""}"))
     End Sub
 
+    ''' <summary>An open follow-up of a contract with no linked person is listed, its supplier name empty.</summary>
+    <Fact>
+    Public Sub ServicoAbertoDeContratoSemPessoa()
+        api.Executar("INSERT INTO Empresas (Codigo_emp, Desc_emp) VALUES (32756, 'Empresa 32756')")
+        api.Executar("INSERT INTO Obras (Empresa_obr, Cod_obr, Descr_obr, Status_obr) VALUES (32756, 'H3A', 'Obra H3', 0)")
+        api.Executar("INSERT INTO ObrUsr (Usr_uo, Emp_uo, Obr_uo) VALUES ('h3usr', 32756, 'H3A')")
+        api.Executar("INSERT INTO Contratos (Empresa_cont, Cod_cont, Obra_cont, Situacao_cont, Status_cont, Objeto_cont) VALUES (32756, 55200, 'H3A', 0, 1, 'Pintura')")
+        api.Executar("INSERT INTO ItensContrato (Empresa_itens, Contrato_itens, Item_itens, Serv_itens, Qtde_itens, Preco_itens, TipoServMat_Itens) VALUES (32756, 55200, 1, 'S55P', 10, 20, 0)")
+        api.Executar("INSERT INTO AcompExecContrato (Empresa_aec, Contrato_aec, Cod_aec, Item_aec, Serv_aec, CodItem_aec, Sequencia_aec, Qtde_aec, Porc_aec, Status_aec) VALUES (32756, 55200, 1, 1, 'S55P', '', '0', 5, 5, 0)")
+
+        Dim servicos = JArray.Parse(api.Postar("AcompContratos/ExportarServicosPorEmpresaObraUsuario", "{""codigo_empresa"":32756,""codigo_obra"":""H3A"",""usuario"":""h3usr""}"))
+        Assert.Equal("55200 S55P []", String.Join("|", servicos.Select(Function(l) $"{l("Contrato_aec")} {l("Serv_aec")} [{l("Nome_pes")}]")))
+    End Sub
+
     ''' <summary>
     ''' A contract's follow-up is refused, and not saved, once the contract's end plus its grace days has passed; a contract
     ''' ended as long ago with no grace set is not blocked.

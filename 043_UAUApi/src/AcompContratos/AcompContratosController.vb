@@ -73,7 +73,7 @@ Public Class AcompContratosController
                 servico.DtInicio_aec = CStr(IIf(IsDBNull(row("DtInicio_aec")), Nothing, row("DtInicio_aec")))
                 servico.Empresa_aec = CInt(row("Empresa_aec"))
                 servico.Item_aec = CInt(row("Item_aec"))
-                servico.Nome_pes = CStr(row("Nome_pes"))
+                servico.Nome_pes = CStr(IIf(IsDBNull(row("Nome_pes")), String.Empty, row("Nome_pes")))
                 servico.Objeto_cont = CStr(row("Objeto_cont"))
                 servico.Porc_aec = CInt(row("Porc_aec"))
                 servico.Preco_itens = CDbl(row("Preco_itens"))
