@@ -529,7 +529,7 @@ Namespace Proposta
 
                         ' The percentage is kept only when a second-interest date is present and
                         ' the percentage is non-zero; otherwise the column is NULL.
-                        If item.dataSegundoJuros.Equals(Nothing) OrElse item.percentualSegundoJuros = 0 Then
+                        If item.dataSegundoJuros.Equals(Nothing) OrElse Not item.percentualSegundoJuros.HasValue OrElse item.percentualSegundoJuros = 0 Then
                             rpPropostaParcelasInfo.SetColumnNull(rpPropostaParcelasInfo.ColumnNames.PorcSegJuros_ppar)
                         Else
                             rpPropostaParcelasInfo.PorcSegJuros_ppar = item.percentualSegundoJuros
