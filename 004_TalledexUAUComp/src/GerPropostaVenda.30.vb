@@ -65,8 +65,8 @@ Partial Public Class GerPropostaVenda
                 Else
                     SqlText.Append(rsParc.Fields("PorcSegJuros_ppar").Value.ToString.Replace(",", ".") & ", ")
                 End If
-                SqlText.Append(rsParc.Fields("CarenciaAtraso_ppar").Value & ", ")
-                SqlText.Append(rsParc.Fields("CarenciaAtrasoCorrecao_ppar").Value & ", ")
+                SqlText.Append(If(IsDBNull(rsParc.Fields("CarenciaAtraso_ppar").Value), "NULL", rsParc.Fields("CarenciaAtraso_ppar").Value) & ", ")
+                SqlText.Append(If(IsDBNull(rsParc.Fields("CarenciaAtrasoCorrecao_ppar").Value), "NULL", rsParc.Fields("CarenciaAtrasoCorrecao_ppar").Value) & ", ")
                 SqlText.Append(rsParc.Fields("CobrarJurosProRata_ppar").Value & ", ")
                 SqlText.Append(IIf(rsParc.Fields("CobrarJurosProRataPrimeiroMes_ppar").Value, 1, 0) & ", ")
                 SqlText.Append("2) ")
@@ -101,8 +101,8 @@ Partial Public Class GerPropostaVenda
                 Else
                     SqlText.Append("   AND PorcSegJuros_ppar = " & rsParc.Fields("PorcSegJuros_ppar").Value.ToString.Replace(",", ".") & " ")
                 End If
-                SqlText.Append("   AND CarenciaAtraso_ppar                = " & rsParc.Fields("CarenciaAtraso_ppar").Value)
-                SqlText.Append("   AND CarenciaAtrasoCorrecao_ppar        = " & rsParc.Fields("CarenciaAtrasoCorrecao_ppar").Value)
+                SqlText.Append("   AND CarenciaAtraso_ppar                " & If(IsDBNull(rsParc.Fields("CarenciaAtraso_ppar").Value), "IS NULL", "= " & rsParc.Fields("CarenciaAtraso_ppar").Value))
+                SqlText.Append("   AND CarenciaAtrasoCorrecao_ppar        " & If(IsDBNull(rsParc.Fields("CarenciaAtrasoCorrecao_ppar").Value), "IS NULL", "= " & rsParc.Fields("CarenciaAtrasoCorrecao_ppar").Value))
                 SqlText.Append("   AND CobrarJurosProRata_ppar            = " & rsParc.Fields("CobrarJurosProRata_ppar").Value)
                 SqlText.Append("   AND CobrarJurosProRataPrimeiroMes_ppar = " & IIf(rsParc.Fields("CobrarJurosProRataPrimeiroMes_ppar").Value, 1, 0))
                 propostaParcela.ExecuteSql(SqlText.ToString)
