@@ -171,9 +171,9 @@ Partial Public Class GerPessoas
             Return "Múltiplas pessoas encontradas."
         End If
         rst.MoveFirst()
-        If rst.Fields("Login_pes").Value = "" Then
+        If rst.Fields("Login_pes").Value & "" = "" Then
             Return "Essa pessoa não possui um login."
-        ElseIf rst.Fields("Email_pes").Value = "" Then
+        ElseIf rst.Fields("Email_pes").Value & "" = "" Then
             Return "Essa pessoa não possui um Email cadastrado."
         ElseIf Email IsNot Nothing AndAlso Email <> "" AndAlso Not rst.Fields("Email_pes").Value.ToString.ToLower().Contains(Email.ToLower) Then
             Return "Email incorreto."

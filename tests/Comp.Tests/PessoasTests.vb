@@ -30,4 +30,14 @@ Public Class PessoasTests
         Assert.Equal({"29002 Mesmo fone Sem responsável", "29003 Fone da pessoa Sem responsável"},
                      repetidos.GetDataTable().Rows.Cast(Of DataRow)().Select(Function(r) $"{r("Num_ppt")} {r("Nome_ppt")} {r("Nome_pes")}").OrderBy(Function(s) s).ToArray())
     End Sub
+
+    ''' <summary>
+    ''' Recovering the web credentials (Pessoas/RecuperarCredenciaisUAUWeb, which the API's tests can't reach without the
+    ''' sign-in's site user) of a person found by e-mail who has no login is refused as such.
+    ''' </summary>
+    <Fact>
+    Public Sub CredenciaisDePessoaSemLoginRecusadas()
+        _banco.Executar("INSERT INTO Pessoas (Cod_pes, Nome_pes, Tipo_pes, Email_pes) VALUES (55220, 'Sem login', 0, 'semlogin55220@h3.example')")
+        Assert.Equal("Essa pessoa não possui um login.", New Talledex.UAU.Comp.GerPessoas().ValidaRecuperarCredenciaisUAUWeb("", "semlogin55220@h3.example"))
+    End Sub
 End Class
