@@ -452,6 +452,8 @@ Namespace Proposta
 
                     End With
                     objPropostaItens.AddNew(itensProposta)
+                    ' AddNew leaves the view filtered to this item's key; the save walks every item.
+                    objPropostaItens.DefaultView.Filter = ""
                 Next
                 Return objPropostaItens
             Catch ex As Exception
