@@ -529,6 +529,8 @@ Partial Public Class GerProspect
 
 									'Se achar um doc tipo 1-4 adiciona informações do documento na lista de ProspectDoc.
 									objProspectDoc.AddNew(objProspectDocInfo)
+									' AddNew leaves the view filtered to this document's key.
+									objProspectDoc.DefaultView.Filter = ""
 
 								End With
 

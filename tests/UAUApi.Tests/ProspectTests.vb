@@ -380,4 +380,23 @@ Public Class ProspectTests
         api.Postar("Prospect/ExcluirDependenteProspect", "{""cod_prospect"": 45030, ""cod_dependente"": 45031, ""grau_parentesco"": 1, ""atualizar_pessoas"": true, ""usuario_logado"": ""ana""}")
         Assert.Equal(0, CInt(api.Executar("SELECT COUNT(*) FROM Dependente WHERE CodFunc_Dep IN (45030, 45031) OR CodDepCad_Dep IN (45030, 45031)")))
     End Sub
+
+    ''' <summary>A prospect saved from its person (buscouDePessoas) takes each of the person's documents, here an identity card and a CPF.</summary>
+    <Fact>
+    Public Sub ProspectVindoDaPessoaRecebeTodosOsDocumentosDela()
+        api.Permitir("CRPROSPECT")
+        For Each comando In {
+            "INSERT INTO CanalComunicacao (Num_Ccm, Descr_Ccm, AtInat_Ccm) VALUES (63200, 'Site', 0)",
+            "INSERT INTO Pessoas (Cod_pes, Nome_pes, Tipo_pes, Cpf_pes) VALUES (63200, 'Ivo Lima', 0, '52998224725')",
+            "INSERT INTO PessoasDoc (CodPes_Doc, Tipo_Doc, Registro_Doc) VALUES (63200, 1, 'RG-63200'), (63200, 2, 'CPF-63200')",
+            "INSERT INTO Prospect (Num_ppt, Nome_ppt, Tipo_ppt, DataCad_ppt, UsrCad_ppt, NumCcm_ppt, CPF_ppt) VALUES (63200, 'Ivo Lima', 0, '2024-05-02', 'ANA', 63200, '52998224725')"}
+            api.Executar(comando)
+        Next
+        api.Postar("Prospect/GravarProspect", JsonConvert.SerializeObject(New With {.buscouDePessoas = True,
+            .prospect = New With {.numeroProspect = 63200, .nomeProspect = "Ivo Lima", .naturezaJuridica = 0, .cpfCnpj = "52998224725", .canalComunicacao = 63200,
+                .numeroCliente = 63200, .dataCadastro = "2024-05-02", .usuarioCadastro = "ANA"},
+            .prospectTelefones = {New With {.ddd = "62", .telefone = "32226320", .tipoTelefone = 0, .principal = True}}}))
+
+        Assert.Equal("1 RG-63200, 2 CPF-63200", api.Executar("SELECT MIN(CAST(Tipo_ppd AS varchar) + ' ' + Registro_ppd) + ', ' + MAX(CAST(Tipo_ppd AS varchar) + ' ' + Registro_ppd) FROM ProspectDoc WHERE NumPpt_ppd = 63200"))
+    End Sub
 End Class
