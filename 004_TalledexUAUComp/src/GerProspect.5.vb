@@ -606,6 +606,8 @@ Partial Public Class GerProspect
 					End If
 
 					objProspDep.AddNew(objProspectDependenteInfo)
+					' AddNew leaves the view filtered to this dependant's key.
+					objProspDep.DefaultView.Filter = ""
 
 				End If
 

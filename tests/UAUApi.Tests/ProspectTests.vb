@@ -399,4 +399,24 @@ Public Class ProspectTests
 
         Assert.Equal("1 RG-63200, 2 CPF-63200", api.Executar("SELECT MIN(CAST(Tipo_ppd AS varchar) + ' ' + Registro_ppd) + ', ' + MAX(CAST(Tipo_ppd AS varchar) + ' ' + Registro_ppd) FROM ProspectDoc WHERE NumPpt_ppd = 63200"))
     End Sub
+
+    ''' <summary>A prospect saved from its person (buscouDePessoas) takes each of the person's dependants who have a prospect of their own.</summary>
+    <Fact>
+    Public Sub ProspectVindoDaPessoaRecebeTodosOsDependentesDela()
+        api.Permitir("CRPROSPECT")
+        For Each comando In {
+            "INSERT INTO CanalComunicacao (Num_Ccm, Descr_Ccm, AtInat_Ccm) VALUES (63300, 'Site', 0)",
+            "INSERT INTO Pessoas (Cod_pes, Nome_pes, Tipo_pes, Cpf_pes) VALUES (63300, 'Eva Reis', 0, '11144477735'), (63301, 'Rui Reis', 0, NULL), (63302, 'Ana Reis', 0, NULL)",
+            "INSERT INTO Dependente (CodFunc_Dep, CodDepCad_Dep, NumGPar_Dep, UsrAlt_Dep, DataAlt_Dep) VALUES (63300, 63301, 3, 'ANA', '2024-05-02'), (63300, 63302, 3, 'ANA', '2024-05-02')",
+            "INSERT INTO Prospect (Num_ppt, Nome_ppt, Tipo_ppt, DataCad_ppt, UsrCad_ppt, NumCcm_ppt, CPF_ppt, CodPes_ppt) VALUES (63300, 'Eva Reis', 0, '2024-05-02', 'ANA', 63300, '11144477735', NULL), " &
+                "(63301, 'Rui Reis', 0, '2024-05-02', 'ANA', 63300, NULL, 63301), (63302, 'Ana Reis', 0, '2024-05-02', 'ANA', 63300, NULL, 63302)"}
+            api.Executar(comando)
+        Next
+        api.Postar("Prospect/GravarProspect", JsonConvert.SerializeObject(New With {.buscouDePessoas = True,
+            .prospect = New With {.numeroProspect = 63300, .nomeProspect = "Eva Reis", .naturezaJuridica = 0, .cpfCnpj = "11144477735", .canalComunicacao = 63300,
+                .numeroCliente = 63300, .dataCadastro = "2024-05-02", .usuarioCadastro = "ANA"},
+            .prospectTelefones = {New With {.ddd = "62", .telefone = "32226330", .tipoTelefone = 0, .principal = True}}}))
+
+        Assert.Equal("63301 63302", api.Executar("SELECT CAST(MIN(NumPptDep_Pdep) AS varchar) + ' ' + CAST(MAX(NumPptDep_Pdep) AS varchar) FROM ProspectDependente WHERE NumPpt_Pdep = 63300"))
+    End Sub
 End Class
