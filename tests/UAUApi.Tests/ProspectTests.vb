@@ -419,4 +419,12 @@ Public Class ProspectTests
 
         Assert.Equal("63301 63302", api.Executar("SELECT CAST(MIN(NumPptDep_Pdep) AS varchar) + ' ' + CAST(MAX(NumPptDep_Pdep) AS varchar) FROM ProspectDependente WHERE NumPpt_Pdep = 63300"))
     End Sub
+
+    ''' <summary>A phone checked against the prospect's own list of two is the prospect's own (1, ProspectAtual) also when it is not the list's last.</summary>
+    <Fact>
+    Public Sub TelefoneDaListaDoProprioProspectNaoSoOUltimo()
+        Assert.Equal("1", api.Postar("Prospect/ValidarTelefoneProspect", "{""num_prosp"":63400,""d_d_d"":""62"",""telefone"":""36340000"",""cod_pes"":0,""dsprosp_tel_json"":""[{\""ProspectTel\"":[" &
+            "{\""DDD_ptl\"":\""System.String\"",\""Fone_ptl\"":\""System.String\"",\""Ramal_ptl\"":\""System.String\"",\""Tipo_ptl\"":\""System.String\""}," &
+            "{\""DDD_ptl\"":\""62\"",\""Fone_ptl\"":\""36340000\"",\""Ramal_ptl\"":\""\"",\""Tipo_ptl\"":\""0\""},{\""DDD_ptl\"":\""62\"",\""Fone_ptl\"":\""36340001\"",\""Ramal_ptl\"":\""\"",\""Tipo_ptl\"":\""0\""}]}]""}"))
+    End Sub
 End Class

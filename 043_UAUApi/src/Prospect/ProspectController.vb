@@ -371,6 +371,7 @@ Namespace Prospect
                     objPrTel.Ramal_ptl = itemSelect("Ramal_ptl").ToString
                     objPrTel.Tipo_ptl = CByte(itemSelect("Tipo_ptl").ToString)
                     ProspectInfo.AddNew(objPrTel)
+                    ProspectInfo.DefaultView.Filter = ""
                 Next
 
                 Dim gerProspect = New GerProspect
