@@ -356,11 +356,11 @@ Public Class GerContabil
     Public Function ConsultarSaldoDeContas(empresa As Integer, mesAno As DateTime, tipo As String) As LancFiscal
         Dim strSQL As New StringBuilder
         Dim saldoContas As New LancFiscal
-        Dim mesReferencia As Date
+        Dim mesReferencia As String
 
         Try
 
-            mesReferencia = CDate(Format(mesAno, "MM/dd/yyyy"))
+            mesReferencia = Format(mesAno, "MM/dd/yyyy")
 
             strSQL.Append($"SELECT Empresa_lf    AS empresa,
                                Conta_lf       AS conta,

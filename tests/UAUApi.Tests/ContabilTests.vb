@@ -90,4 +90,13 @@ Public Class ContabilTests
         Assert.Equal({"1.1 D 10 03/2024", "2.1 C 7 02/2024", "2.1 D 4 02/2024"}, saldos.Select(
             Function(s) $"{s("Conta")} {s("CreditoDebito")} {CDec(s("Valor"))} {CDate(s("Mes")):MM/yyyy}").OrderBy(Function(s) s))
     End Sub
+
+    ''' <summary>A month asked by a day after the 12th (its last, 31 March) gives that month's balances, as its 1st does.</summary>
+    <Fact>
+    Public Sub SaldoDeContasPeloUltimoDiaDoMes()
+        api.Executar("INSERT INTO LancFiscal (Empresa_lf, Num_lf, Conta_lf, Acao_lf, Valor_lf, MesFisc_lf, Ano_lf, Tipo_lf) VALUES (32750, 45000, '1.1', 'D', 10, '2024-03-01', 2024, 1), (32750, 45001, '1.1', 'D', 5, '2024-04-01', 2024, 1)")
+
+        Dim saldos = JArray.Parse(api.Postar("Contabil/ConsultarSaldoDeContas", "{""Empresa"":32750,""MesAno"":""2024-03-31"",""Tipo"":""9""}"))
+        Assert.Equal({"1.1 D 10 03/2024"}, saldos.Select(Function(s) $"{s("Conta")} {s("CreditoDebito")} {CDec(s("Valor"))} {CDate(s("Mes")):MM/yyyy}"))
+    End Sub
 End Class
