@@ -1166,10 +1166,10 @@ Public Class GerAtendimento
             atendimento.Joins("ItensVenda").CodPes_atd.JoinColumn = "Cliente_Ven"
             atendimento.Where.CodCateg_atd.Operator = WhereParameter.Operand.in
             atendimento.Where.CodCateg_atd.Value = Categ
-            ' BETWEEN includes both ends. Because DataCad_atd holds a time, a periodoFim at
-            ' midnight leaves out the rest of that day.
+            ' BETWEEN includes both ends. DataCad_atd holds a time, so the end is taken to the
+            ' last second of periodoFim's day, which counts whole.
             atendimento.Where.DataCad_atd.BetweenBeginValue = periodoInicio
-            atendimento.Where.DataCad_atd.BetweenEndValue = periodoFim
+            atendimento.Where.DataCad_atd.BetweenEndValue = New Date(periodoFim.Year, periodoFim.Month, periodoFim.Day, 23, 59, 59, 0)
             atendimento.Where.DataCad_atd.Operator = WhereParameter.Operand.Between
             atendimento.Query.Load("AND")
             Return atendimento

@@ -278,19 +278,19 @@ Public Class AtendimentoTests
         End Try
     End Sub
 
-    ''' <summary>By category: ConsultarAtendimentoPorPessoaComentario lists the tickets of the categories given opened within the period, with the person's name; ConsultarCategoriaAtendimentoWeb lists the web's categories registered for a type of ticket; ConsultarCategDeComentAtivas lists the active categories.</summary>
+    ''' <summary>By category: ConsultarAtendimentoPorPessoaComentario lists the tickets of the categories given opened within the period (its last day whatever the hour), with the person's name; ConsultarCategoriaAtendimentoWeb lists the web's categories registered for a type of ticket; ConsultarCategDeComentAtivas lists the active categories.</summary>
     <Fact>
     Public Sub ConsultasPorCategoria()
         api.Executar("INSERT INTO Pessoas (Cod_pes, Nome_pes) VALUES (14010, 'Cliente 14010')")
         api.Executar("INSERT INTO CategoriasDeComentario (Codigo_cger, Desc_cger, AtInat_cger) VALUES ('AT14010', 'Vazamento 14010', 0), ('AT14011', 'Pintura 14011', 0), ('AT14012', 'Outra 14012', 1)")
         api.Executar("INSERT INTO Atendimento (Num_atd, CodCateg_atd, Descr_atd, Status_atd, CodPes_atd, DataCad_atd) VALUES " &
             "(14010, 'AT14010', 'Banheiro', 0, 14010, '2026-02-10 09:00:00'), (14011, 'AT14010', 'Cozinha', 0, 14010, '2026-03-20 09:00:00'), " &
-            "(14012, 'AT14011', 'Sala', 0, 14010, '2026-02-15 09:00:00'), (14013, 'AT14012', 'Quarto', 0, 14010, '2026-02-16 09:00:00')")
+            "(14012, 'AT14011', 'Sala', 0, 14010, '2026-02-15 09:00:00'), (14013, 'AT14012', 'Quarto', 0, 14010, '2026-02-16 09:00:00'), (45200, 'AT14011', 'Varanda', 0, 14010, '2026-02-28 14:00:00')")
         api.Executar("INSERT INTO CategComentAtendimentoUAUWEB (NumCfgAtdWeb_CatAtdWeb, CodComentario_CatAtdWeb) VALUES (14010, 'AT14010'), (14010, 'AT14011')")
         api.Executar("INSERT INTO CategComentTipoAtendimento (NumCger_ccta, TipoAtendimento_ccta) VALUES ('AT14010', 3), ('AT14011', 4), ('AT14012', 3)")
 
         Dim texto = api.Postar("Atendimento/ConsultarAtendimentoPorPessoaComentario", "{""codigo_pessoa"":14010,""lista_categoria"":[""AT14010"",""AT14011""],""periodo_incio"":""2026-02-01T00:00:00"",""periodo_fim"":""2026-02-28T00:00:00""}")
-        Assert.Equal("14010 Vazamento 14010 Cliente 14010|14012 Pintura 14011 Cliente 14010", String.Join("|", JArray.Parse(texto)(0)("MyTable").Skip(1).
+        Assert.Equal("14010 Vazamento 14010 Cliente 14010|14012 Pintura 14011 Cliente 14010|45200 Pintura 14011 Cliente 14010", String.Join("|", JArray.Parse(texto)(0)("MyTable").Skip(1).
             Select(Function(l) $"{l("Num_atd")} {l("Desc_cger")} {l("Nome_pes")}").OrderBy(Function(t) t)))
 
         texto = api.Postar("Atendimento/ConsultarCategoriaAtendimentoWeb", "{""tipo_atend"":""3""}")
