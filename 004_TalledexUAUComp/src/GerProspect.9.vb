@@ -134,12 +134,13 @@ Partial Public Class GerProspect
             ' Top is set only after the count in ConsultarProspectsComFiltroEPaginacao has run, so
             ' totalRegistros holds the full filtered total. Example: 20 per page and page 3 give
             ' Top 60, the middle query keeps rows 41 to 60, and the outer query puts them back in
-            ' order.
+            ' order. The middle query takes only the rows left after the pages before: with 50
+            ' rows, page 3 keeps 10, rows 41 to 50.
             rpProspect.Query.Top = qtdRegistros * numPagina 'Multiplica a quantidade de registros exibidos com a página selecionada.
 
             query.AppendLine("SELECT * ")
             query.AppendLine("FROM   ( ")
-            query.AppendLine("           SELECT TOP " & qtdRegistros & "* ")
+            query.AppendLine("           SELECT TOP " & Math.Max(0, Math.Min(qtdRegistros, rpProspect.RowCount - qtdRegistros * (numPagina - 1))) & "* ")
             query.AppendLine("           FROM   ( ")
             query.AppendLine("                      " & rpProspect.Query.GenerateSQL() & " ")
             query.AppendLine("                         ORDER BY ")
@@ -147,9 +148,7 @@ Partial Public Class GerProspect
             query.AppendLine("                  ) AS Result ")
             query.AppendLine("         ORDER BY ")
             Dim vQuery As String
-            ' The middle query reads the first Top rows from the end by flipping the direction.
-            ' When fewer rows exist than Top, as with 50 rows for page 3, the last page returns
-            ' rows 31 to 50.
+            ' The middle query reads the page's rows from the end by flipping the direction.
             If (orderBy.Contains("DESC")) Then 'Como sempre é realizada a consulta das primeiras páginas até as últimas, é necessária trocar o sort.
                 vQuery = Replace(orderBy, "DESC", "ASC")
             Else

@@ -427,4 +427,14 @@ Public Class ProspectTests
             "{\""DDD_ptl\"":\""System.String\"",\""Fone_ptl\"":\""System.String\"",\""Ramal_ptl\"":\""System.String\"",\""Tipo_ptl\"":\""System.String\""}," &
             "{\""DDD_ptl\"":\""62\"",\""Fone_ptl\"":\""36340000\"",\""Ramal_ptl\"":\""\"",\""Tipo_ptl\"":\""0\""},{\""DDD_ptl\"":\""62\"",\""Fone_ptl\"":\""36340001\"",\""Ramal_ptl\"":\""\"",\""Tipo_ptl\"":\""0\""}]}]""}"))
     End Sub
+
+    ''' <summary>The last page of the prospect search holds only the rows left after the pages before it: of three prospects at two a page, page 2 is the third alone.</summary>
+    <Fact>
+    Public Sub UltimaPaginaDosProspectsTrazSoOQueSobra()
+        api.Executar("INSERT INTO Prospect (Num_ppt, Nome_ppt, Tipo_ppt, DataCad_ppt, UsrCad_ppt) VALUES (70101, 'Pag70 A', 0, '2024-05-02', 'ANA'), (70102, 'Pag70 B', 0, '2024-05-02', 'ANA'), (70103, 'Pag70 C', 0, '2024-05-02', 'ANA')")
+
+        Dim pagina = JObject.Parse(api.Postar("Prospect/ConsultarProspectsComFiltroEPaginacao", "{""enumop_visao"": 2, ""enumbuscar_por"": 0, ""valor_pesquisar"": ""Pag70%"", " &
+                                              """qtd_registros"": 2, ""num_pagina"": 2, ""order_by"": ""Num_ppt ASC"", ""todos_prospect"": true}"))
+        Assert.Equal("3: 70103", $"{pagina("totalRegistros")}: {String.Join(",", pagina("prospects").Select(Function(p) CStr(p("Num_ppt"))))}")
+    End Sub
 End Class
