@@ -126,6 +126,9 @@ Partial Public Class GerProspect
             oPesInfo = MontaObjetoProspectPessoa(intNumProsp, -1, usuarioLogado, False, "")
 
             If Not ValidarMigracaoProspect(oPesInfo, oProspEndCobranca, mensagemRetorno) Then
+                If iniciarTransacao Then
+                    Trans.RollbackTransaction()
+                End If
                 Return -1
             End If
 

@@ -40,4 +40,22 @@ Public Class PessoasTests
         _banco.Executar("INSERT INTO Pessoas (Cod_pes, Nome_pes, Tipo_pes, Email_pes) VALUES (55220, 'Sem login', 0, 'semlogin55220@h3.example')")
         Assert.Equal("Essa pessoa não possui um login.", New Talledex.UAU.Comp.GerPessoas().ValidaRecuperarCredenciaisUAUWeb("", "semlogin55220@h3.example"))
     End Sub
+
+    ' A prospect with no CPF/CNPJ is refused for migration to a person (-1) and the migration closes the transaction it
+    ' opened: the prospect deleted next on the same thread is gone for another connection.
+    <Fact>
+    Public Sub MigracaoRecusadaNaoDeixaATransacaoAbertaParaOQueVemDepois()
+        _banco.Executar("INSERT INTO Prospect (Num_ppt, Nome_ppt, Tipo_ppt) VALUES (70201, 'Sem documento', 0)")
+        Dim gerProspect As New Talledex.UAU.Comp.GerProspect()
+        Try
+            Assert.Equal(-1, gerProspect.MigrarProspectPessoa(70201, "ANA"))
+            gerProspect.ExcluirProspect(70201)
+            Using c As New SqlClient.SqlConnection(_banco.Conexao)
+                c.Open()
+                Assert.Equal(0, CInt(New SqlClient.SqlCommand("SELECT COUNT(*) FROM Prospect WHERE Num_ppt = 70201", c).ExecuteScalar()))
+            End Using
+        Finally
+            Talledex.UAU.DAL.TransactionMgr.ThreadTransactionMgrReset()
+        End Try
+    End Sub
 End Class
