@@ -271,7 +271,7 @@ Public Class UsuariosTests
 
     ''' <summary>
     ''' A user's companies and works a page at a time, of a state or of all: a stopped work (1) is left out, one of status 3 is
-    ''' listed.
+    ''' listed; page 0 gives every page's works of the state asked.
     ''' </summary>
     <Fact>
     Public Sub EmpresasEObrasDoUsuarioPaginadas()
@@ -288,6 +288,8 @@ Public Class UsuariosTests
         Dim segunda = pagina("", 2)
         Assert.Equal({"W2043"}, segunda("Lista").Select(Function(o) CStr(o("codigoObra"))))
         Assert.Equal(2, CInt(segunda("TotalPage")))
+        ' Page 0 lists them all at once, under the same filters.
+        Assert.Equal({"W2043"}, JArray.Parse(api.Postar("Usuarios/ListarEmpresasObrasPorUsuario", "{""Usuario"":""U20040"",""Uf"":""SP"",""Page"":0}")).Select(Function(o) CStr(o("Cod_obr"))))
     End Sub
 
     ''' <summary>A user's departments and posts: one without a post comes with none (null), one whose department has no row is left out.</summary>

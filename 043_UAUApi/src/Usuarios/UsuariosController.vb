@@ -495,6 +495,9 @@ Namespace Usuarios
                 Else
                     Dim SelecionarTodasRequest As New Models.Usuarios.SelecionarTodasEmpresasObrasPorUsuarioRequest
                     SelecionarTodasRequest.usuario = request.Usuario
+                    SelecionarTodasRequest.Empresa = request.Empresa
+                    SelecionarTodasRequest.Obra = request.Obra
+                    SelecionarTodasRequest.UF = request.Uf
                     Return SelecionarTodasEmpresasObrasPorUsuario(SelecionarTodasRequest)
                 End If
             Catch ex As Exception
