@@ -199,7 +199,7 @@ Namespace Boletos
                     .TamCampoValorDescontoUltimaParc = 15
 
                     .DescrCampoDataCalculoAntecipacao = "[Data de cálculo da antecipação]"
-                    .TamCampoValorDescontoUltimaParc = 10
+                    .TamCampoDataCalculoAntecipacao = 10
 
                     .DescrCampoFimMensagemAntecipacaoParc = "[Fim Mensagem de Antecipação]"
                     .TamCampoFimMensagemAntecipacao = 0
