@@ -551,6 +551,7 @@ Namespace Proposta
                         rpPropostaParcelasInfo.CobrarTaxaAdm_ppar = item.cobrarTaxaAdministrativa
                     End With
                     rpPropostaParcelas.AddNew(rpPropostaParcelasInfo)
+                    rpPropostaParcelas.DefaultView.Filter = ""
                 Next
 
                 Return rpPropostaParcelas

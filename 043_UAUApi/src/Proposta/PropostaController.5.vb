@@ -481,6 +481,7 @@ Namespace Proposta
                     End With
 
                     oPropostaParamModeloParcelas.AddNew(oPropostaParamModeloParcelasInfo)
+                    oPropostaParamModeloParcelas.DefaultView.Filter = ""
                 Next
 
                 Return oPropostaParamModeloParcelas

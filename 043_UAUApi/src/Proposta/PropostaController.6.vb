@@ -114,6 +114,7 @@ Namespace Proposta
                     End With
 
                     propParcela.AddNew(propParametro)
+                    propParcela.DefaultView.Filter = ""
                 Next
                 Return propParcela
             Catch ex As Exception
@@ -342,6 +343,7 @@ Namespace Proposta
 
                     End With
                     objPropostaComissao.AddNew(propostaComissoes)
+                    objPropostaComissao.DefaultView.Filter = ""
                     numComissao = numComissao + 1
                 Next
 
@@ -410,6 +412,7 @@ Namespace Proposta
                     End If
 
                     objPropComissaoParcelamento.AddNew(propostaComissaoParcelamento)
+                    objPropComissaoParcelamento.DefaultView.Filter = ""
                 Next
 
                 Return objPropComissaoParcelamento
@@ -489,6 +492,7 @@ Namespace Proposta
                         End If
                     End With
                     objPropostaCliente.AddNew(propostaClientes)
+                    objPropostaCliente.DefaultView.Filter = ""
                 Next
                 Return objPropostaCliente
 
@@ -524,6 +528,7 @@ Namespace Proposta
 
                     End With
                     objPropostaPlanoIndex.AddNew(propostaPlanoIndexador)
+                    objPropostaPlanoIndex.DefaultView.Filter = ""
                 Next
                 Return objPropostaPlanoIndex
 
@@ -561,6 +566,7 @@ Namespace Proposta
 
                     End With
                     objPropostaSeguro.AddNew(propostaVendaSeguro)
+                    objPropostaSeguro.DefaultView.Filter = ""
 
                 Next
                 Return objPropostaSeguro
@@ -622,6 +628,7 @@ Namespace Proposta
                         customasRetencaoParcela.CapRepasse_pcrp = .codigoCap
                     End With
                     objPropostaCustasRetPar.AddNew(customasRetencaoParcela)
+                    objPropostaCustasRetPar.DefaultView.Filter = ""
                 Next
                 Return objPropostaCustasRetPar
             Catch ex As Exception
