@@ -213,7 +213,7 @@ namespace SqlServerStandIn
                     try { cmd.Prepare(); break; }
                     catch (SqliteException e) when (e.Message.StartsWith("SQLite Error 1: 'ambiguous column name: ") && !e.Message.Substring(40).TrimEnd('.', '\'').Contains("."))
                     {
-                        var qualified = SqlRewriter.OnScope(statement, e.Message.Substring(40).TrimEnd('.', '\''), TableColumns);
+                        var qualified = SqlRewriter.OnScope(statement, e.Message.Substring(40).TrimEnd('.', '\''), TableColumns, q => Columns(q, vars));
                         if (qualified == null) break;
                         statement = qualified;
                         cmd.CommandText = SqlRewriter.Rewrite(statement, variable, _dayFirst, pivot);

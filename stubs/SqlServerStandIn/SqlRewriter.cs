@@ -252,11 +252,13 @@ namespace SqlServerStandIn
 
         /// <summary>An unqualified column of a join's ON that a table joined after it repeats: SQL Server reads it in the tables
         /// joined up to that ON, SQLite in all of them (ambiguous). Each such column is qualified with the one table up to its ON
-        /// that has it (columnsOf: a table's columns); null when none is.</summary>
-        internal static List<SqlToken> OnScope(List<SqlToken> input, string column, Func<string, ICollection<string>> columnsOf)
+        /// that has it (columnsOf: a table's columns; queryColumns: a derived table's, from its query); null when none is.</summary>
+        internal static List<SqlToken> OnScope(List<SqlToken> input, string column, Func<string, ICollection<string>> columnsOf,
+            Func<List<SqlToken>, ICollection<string>> queryColumns = null)
         {
             var t = new List<SqlToken>(input);
             var tables = new Dictionary<int, List<string[]>>(); // per depth, the tables of its FROM so far: { table (null: a subquery), alias }
+            var derived = new Dictionary<string[], List<SqlToken>>(); // a subquery's query
             var from = new HashSet<int>();
             int depth = 0, on = -1, sub = -1;
             bool changed = false;
@@ -274,7 +276,8 @@ namespace SqlServerStandIn
                     if (!tables.ContainsKey(depth) || i + 1 >= t.Count) continue;
                     int j = i + 1;
                     string table = null;
-                    if (t[j].IsSymbol("(")) j = Close(t, j);
+                    List<SqlToken> query = null;
+                    if (t[j].IsSymbol("(")) { int open = j; j = Close(t, j); query = t.GetRange(open + 1, j - open - 1); }
                     else if (t[j].Kind == TokenKind.Word || t[j].Kind == TokenKind.Name)
                     {
                         while (j + 2 < t.Count && t[j + 1].IsSymbol(".")) j += 2;
@@ -285,12 +288,14 @@ namespace SqlServerStandIn
                     if (j + 2 < t.Count && t[j + 1].Is("AS")) alias = t[j + 2].Text;
                     else if (j + 1 < t.Count && (t[j + 1].Kind == TokenKind.Name || t[j + 1].Kind == TokenKind.Word && !AfterTable.Contains(t[j + 1].Text))) alias = t[j + 1].Text;
                     tables[depth].Add(new[] { table, alias });
+                    if (query != null && query.Count > 0 && query[0].Is("SELECT")) derived[tables[depth][tables[depth].Count - 1]] = query;
                     continue;
                 }
                 if (k.Is("ON") && tables.ContainsKey(depth)) { on = depth; continue; }
                 if (on < 0 || depth < on || sub >= 0 || !k.Text.Equals(column, StringComparison.OrdinalIgnoreCase) || (k.Kind != TokenKind.Word && k.Kind != TokenKind.Name)) continue;
                 if ((i > 0 && t[i - 1].IsSymbol(".")) || (i + 1 < t.Count && (t[i + 1].IsSymbol(".") || t[i + 1].IsSymbol("(")))) continue;
-                var having = tables[on].Where(x => x[0] != null && columnsOf(x[0]).Contains(column)).ToList();
+                var having = tables[on].Where(x => x[0] != null ? columnsOf(x[0]).Contains(column)
+                    : queryColumns != null && derived.ContainsKey(x) && queryColumns(derived[x]).Contains(column, StringComparer.OrdinalIgnoreCase)).ToList();
                 if (having.Count != 1) continue;
                 t.InsertRange(i, new[] { new SqlToken(TokenKind.Name, having[0][1]), Sym(".") });
                 i += 2;
