@@ -178,7 +178,7 @@ Public Class AcompContratosTests
     ''' <summary>An open follow-up of a contract with no linked person is listed, its supplier name empty.</summary>
     <Fact>
     Public Sub ServicoAbertoDeContratoSemPessoa()
-        api.Executar("INSERT INTO Empresas (Codigo_emp, Desc_emp) VALUES (32756, 'Empresa 32756')")
+        api.Executar("INSERT INTO Empresas (Codigo_emp, Desc_emp) SELECT 32756, 'Empresa 32756' WHERE NOT EXISTS (SELECT 1 FROM Empresas WHERE Codigo_emp = 32756)")
         api.Executar("INSERT INTO Obras (Empresa_obr, Cod_obr, Descr_obr, Status_obr) VALUES (32756, 'H3A', 'Obra H3', 0)")
         api.Executar("INSERT INTO ObrUsr (Usr_uo, Emp_uo, Obr_uo) VALUES ('h3usr', 32756, 'H3A')")
         api.Executar("INSERT INTO Contratos (Empresa_cont, Cod_cont, Obra_cont, Situacao_cont, Status_cont, Objeto_cont) VALUES (32756, 55200, 'H3A', 0, 1, 'Pintura')")
@@ -187,6 +187,35 @@ Public Class AcompContratosTests
 
         Dim servicos = JArray.Parse(api.Postar("AcompContratos/ExportarServicosPorEmpresaObraUsuario", "{""codigo_empresa"":32756,""codigo_obra"":""H3A"",""usuario"":""h3usr""}"))
         Assert.Equal("55200 S55P []", String.Join("|", servicos.Select(Function(l) $"{l("Contrato_aec")} {l("Serv_aec")} [{l("Nome_pes")}]")))
+    End Sub
+
+    ''' <summary>
+    ''' An open follow-up of a structure item whose service's open inspection (FVS) is kept by unit and structure lists the
+    ''' questionnaire of the service's screen answered for that unit and structure as answered (Respondido 1).
+    ''' </summary>
+    <Fact>
+    Public Sub QuestionarioRespondidoDaFvsPorUnidadeEstrutura()
+        api.Executar("INSERT INTO Empresas (Codigo_emp, Desc_emp) SELECT 32756, 'Empresa 32756' WHERE NOT EXISTS (SELECT 1 FROM Empresas WHERE Codigo_emp = 32756)")
+        api.Executar("INSERT INTO Obras (Empresa_obr, Cod_obr, Descr_obr, Status_obr) VALUES (32756, 'H3C', 'Obra H3C', 0)")
+        api.Executar("INSERT INTO ObrUsr (Usr_uo, Emp_uo, Obr_uo) VALUES ('h3usr', 32756, 'H3C')")
+        api.Executar("INSERT INTO Contratos (Empresa_cont, Cod_cont, Obra_cont, Situacao_cont, Status_cont, Objeto_cont) VALUES (32756, 55700, 'H3C', 0, 1, 'Reboco')")
+        api.Executar("INSERT INTO ItensContrato (Empresa_itens, Contrato_itens, Item_itens, Serv_itens, Qtde_itens, Preco_itens, TipoServMat_Itens) VALUES (32756, 55700, 1, 'S557', 10, 20, 0)")
+        api.Executar("INSERT INTO ItensDeEstrutura (Codigo_cger, Desc_cger) VALUES ('E557', 'Parede 557')")
+        api.Executar("INSERT INTO AcompExecContrato (Empresa_aec, Contrato_aec, Cod_aec, Item_aec, Serv_aec, CodItem_aec, Sequencia_aec, Qtde_aec, Porc_aec, Status_aec) VALUES (32756, 55700, 1, 1, 'S557', 'E557', '1', 5, 5, 0)")
+        api.Executar("INSERT INTO Composicoes (Cod_comp, Descr_comp) VALUES ('S557', 'Reboco 557')")
+        api.Executar("INSERT INTO PrdSrv (NumProd_psc, Descricao_psc) VALUES (55700, 'Apto 557')")
+        api.Executar("INSERT INTO UnidadePer (Empresa_unid, Obra_unid, Prod_unid, NumPer_unid, Identificador_unid) VALUES (32756, 'H3C', 55700, 1, 'A-557')")
+        api.Executar("INSERT INTO RegistroControleServico (Emp_ContServ, Obra_ContServ, Num_ContServ, CodServico_ContServ, LocalRegistro_ContServ, Responsavel_ContServ) VALUES (32756, 'H3C', 55700, 'S557', 'Bloco', 'Resp')")
+        api.Executar("INSERT INTO FVSUnidade (Empresa_FvsUn, Obra_FvsUn, CodServico_FvsUn, NumContServ_FvsUn, Prod_FvsUn, NumPer_FvsUn, Aprovada_FvsUn) VALUES (32756, 'H3C', 'S557', 55700, 55700, 1, 0)")
+        api.Executar("INSERT INTO FVSUnidadeEstrutura (Empresa_FvsUnEst, Obra_FvsUnEst, CodServico_FvsUnEst, NumContServ_FvsUnEst, Prod_FvsUnEst, NumPer_FvsUnEst, Sequencia_FvsUnEst, Tipo_FvsUnEst, CodItem_FvsUnEst, Aprovada_FvsUnEst) " &
+                     "VALUES (32756, 'H3C', 'S557', 55700, 55700, 1, '1', 1, 'E557', 0)")
+        api.Executar("INSERT INTO Formulario (Num_Form, Descr_Form, AtInat_form) VALUES (32757, 'Checklist 557', 0)")
+        api.Executar("INSERT INTO FormTipoPesq (NumForm_ftp, CodFrm_ftp) VALUES (32757, 'frmCadConServico')")
+        api.Executar("INSERT INTO FormTipoPesqReg (NumForm_ftpR, CodFrm_ftpR, Identificador_ftpR) VALUES (32757, 'frmCadConServico', 'CompGeral S557')")
+        api.Executar("INSERT INTO Questionario (NumForm_Quest, Identificador_Quest, DataCad_Quest, UsrCad_Quest) VALUES (32757, 'FVSUnidadeEstrutura 55700-S557-H3C-55700-1-1-32756', '2024-05-02', 'h3usr')")
+
+        Dim servicos = JArray.Parse(api.Postar("AcompContratos/ExportarServicosPorEmpresaObraUsuario", "{""codigo_empresa"":32756,""codigo_obra"":""H3C"",""usuario"":""h3usr""}"))
+        Assert.Equal("32757 Checklist 557 1", String.Join("|", servicos.SelectMany(Function(l) l("fvs")).SelectMany(Function(f) f("Questionarios")).Select(Function(q) $"{q("Num_Form")} {q("Descr_Form")} {q("Respondido")}")))
     End Sub
 
     ''' <summary>

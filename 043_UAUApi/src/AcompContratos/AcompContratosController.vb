@@ -122,7 +122,7 @@ Public Class AcompContratosController
                             codResp = "FVSUnidadeEstrutura " & rowfvs("NumContServ_FvsUn") & "-" &
                                                          rowfvs("CodServico_FvsUn") & "-" &
                                                          rowfvs("Obra_FvsUn") & "-" &
-                                                         rowfvs("Prod_FvsUn") & "-" & "-" & rowfvs("NumPer_FvsUn") & "-" & rowfvs("Sequencia_FvsUnEst") & "-" &
+                                                         rowfvs("Prod_FvsUn") & "-" & rowfvs("NumPer_FvsUn") & "-" & rowfvs("Sequencia_FvsUnEst") & "-" &
                                                           rowfvs("Emp_ContServ")
                         Else
                             codResp = "REGCONTSERVICO " & fvs.Num_ContServ & "-" & servico.Serv_aec & "-" & fvs.Obra_ContServ & "-" & fvs.Emp_ContServ
