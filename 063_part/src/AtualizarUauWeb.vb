@@ -315,10 +315,10 @@ Public Class AtualizarUauWeb
         Try
             Dim origem As String = destino.TrimEnd("\"c) & "\bkp\"
             Dim rollbackSucesso As Boolean = True
-            rollbackSucesso = Me.arquivos.CopiarArquivos(origem, destino, Nothing)
 
             rollbackSucesso = iis.StopAppPool(siteAtual.PoolApplicativo)
             If (rollbackSucesso) Then
+                rollbackSucesso = Me.arquivos.CopiarArquivos(origem, destino, Nothing)
                 If (rollbackSucesso) Then
                     rollbackSucesso = Me.arquivos.ExecutarArquivo(destino.TrimEnd("\"c) & "\bin".TrimEnd("\"c), REGCOMPWS, Nothing)
                     If (Not rollbackSucesso) Then

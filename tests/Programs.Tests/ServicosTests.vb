@@ -34,6 +34,18 @@ Public Class ServicosTests
     End Sub
 
     <Fact>
+    Public Sub GerModulosSvc_AtualizarUauWeb_rollback_so_copia_o_backup_com_o_pool_parado()
+        ' The IIS stand-in has no pools, so the site's pool can't be stopped: the backup must not be copied back.
+        Dim tipo = Reflection.Assembly.LoadFrom(Path.Combine(Saida("063_part"), "GerModulosSvc.exe")).GetType("AtualizarUauWeb", True)
+        ' On Linux the job's "site\bkp\" names one folder beside the site's.
+        Dim destino = Path.Combine(PastaTemporaria(), "site")
+        Directory.CreateDirectory(destino & "\bkp\")
+        File.WriteAllText(Path.Combine(destino & "\bkp\", "a.dll"), "bkp")
+        tipo.GetMethod("RollbackAtualizacaoUauWeb", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Activator.CreateInstance(tipo), {destino})
+        Assert.False(File.Exists(Path.Combine(destino, "a.dll")))
+    End Sub
+
+    <Fact>
     Public Sub GerModulosSvc_AtualizarInfoUau_tenta_a_atualizacao()
         Using New Servico("063_part", "GerModulosSvc.exe", 8732)
             Dim canal As New DuplexChannelFactory(Of IAtualizarInfoUau)(New GerModulosCallBack(), New NetTcpBinding(SecurityMode.None),
