@@ -437,4 +437,14 @@ Public Class ProspectTests
                                               """qtd_registros"": 2, ""num_pagina"": 2, ""order_by"": ""Num_ppt ASC"", ""todos_prospect"": true}"))
         Assert.Equal("3: 70103", $"{pagina("totalRegistros")}: {String.Join(",", pagina("prospects").Select(Function(p) CStr(p("Num_ppt"))))}")
     End Sub
+
+    ''' <summary>The prospect search by registration date ("dd/mm/yyyy|dd/mm/yyyy") lists the prospects registered in that span.</summary>
+    <Fact>
+    Public Sub BuscaDeProspectsPorDataDeCadastro()
+        api.Executar("INSERT INTO Prospect (Num_ppt, Nome_ppt, Tipo_ppt, DataCad_ppt, UsrCad_ppt) VALUES (45601, 'Dt456 A', 0, '1987-03-10', 'ANA'), (45602, 'Dt456 B', 0, '1987-04-05', 'ANA')")
+
+        Dim pagina = JObject.Parse(api.Postar("Prospect/ConsultarProspectsComFiltroEPaginacao", "{""enumop_visao"": 2, ""enumbuscar_por"": 3, ""valor_pesquisar"": ""01/03/1987|31/03/1987"", " &
+                                              """qtd_registros"": 10, ""num_pagina"": 1, ""order_by"": ""Num_ppt ASC"", ""todos_prospect"": true}"))
+        Assert.Equal("1: 45601", $"{pagina("totalRegistros")}: {String.Join(",", pagina("prospects").Select(Function(p) CStr(p("Num_ppt"))))}")
+    End Sub
 End Class

@@ -501,6 +501,8 @@ Namespace UAU.DAL
                 Case WhereParameter.Operand.IsNotNull
                     Return column & " IS NOT NULL"
                 Case WhereParameter.Operand.Between
+                    ' A lower bound given in Value alone (the upper bound, if any, written by the caller inside it).
+                    If wp.BetweenBeginValue Is Nothing AndAlso wp.BetweenEndValue Is Nothing AndAlso wp.Value IsNot Nothing Then Return column & " >= " & ValueText(wp, wp.Value, params)
                     Return column & " BETWEEN " & ValueText(wp, wp.BetweenBeginValue, params) & " AND " & ValueText(wp, wp.BetweenEndValue, params)
                 Case WhereParameter.Operand.In_, WhereParameter.Operand.NotIn
                     Dim op As String = If(wp.Operator = WhereParameter.Operand.NotIn, " NOT IN (", " IN (")
