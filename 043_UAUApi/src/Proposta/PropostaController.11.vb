@@ -68,9 +68,9 @@ Namespace Proposta
 						' Nullable targets (Date?, Double?, Byte?) are still only set when the
 						' column is not DBNull.
 						If (Not IsDBNull(propParamParc.DefaultView.Fields("DataSegJuros_plp").Value)) Then .dataSegundoJuros = CType(propParamParc.DefaultView.Fields("DataSegJuros_plp").Value, Date?)
-						' The second interest percentage is rounded to two places (1.2345 becomes
-						' 1.23), while PorcJuros_plp above is copied as stored.
-						If (Not IsDBNull(propParamParc.DefaultView.Fields("PorcSegJuros_plp").Value)) Then .percentualSegundoJuros = CType(MetodosGerais.ArredN(propParamParc.DefaultView.Fields("PorcSegJuros_plp").Value, 2), Double?)
+						' The second interest percentage keeps 6 places, as the model parameters'
+						' one does (PorcSegJuros_pmp).
+						If (Not IsDBNull(propParamParc.DefaultView.Fields("PorcSegJuros_plp").Value)) Then .percentualSegundoJuros = CType(MetodosGerais.ArredN(propParamParc.DefaultView.Fields("PorcSegJuros_plp").Value, 6), Double?)
 						' Same True-to-1, otherwise-0 mapping as TipoValor_plp.
 						If (Not IsDBNull(propParamParc.DefaultView.Fields("CobrarJurosProRataPrimeiroMes_plp").Value)) Then .cobrarJurosProRataPrimeiroMes = CType(IIf(propParamParc.DefaultView.Fields("CobrarJurosProRataPrimeiroMes_plp").Value = True, 1, 0), Byte)
 						If (Not IsDBNull(propParamParc.DefaultView.Fields("Competencia_plp").Value)) Then .competencia = CType(propParamParc.DefaultView.Fields("Competencia_plp").Value, Byte?)
