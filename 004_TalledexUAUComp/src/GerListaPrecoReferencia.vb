@@ -427,6 +427,7 @@ Partial Public Class GerListaPrecoReferencia
                 objInfoInstance = objInfo.GetInfoData
 
                 objInfoInstance.Status_lprf = 1
+                objInfoInstance.UsrAlt_lprf = UsrAltIlprf
                 objInfoInstance.DataAlt_lprf = DateTime.Now
 
                 If verificarStatusListaPrincipal Then

@@ -125,4 +125,12 @@ Public Class ListaPrecoReferenciaTests
             String.Join(",", {"I60070", "I60071"}.Select(Function(c) $"{{""CodFornecedor"":60070,""NumeroLista"":{lista},""CodIns"":""{c}"",""CodUnIns"":""KG"",""PrecoOrcadoIns"":5}}")) & "]}")
         Assert.Equal(0, Convert.ToInt32(api.Executar($"SELECT Status_lprf FROM ListaPrecoReferForn WHERE NumLista_lprf = {lista} AND CodForn_lprf = 60070")))
     End Sub
+
+    ''' <summary>A supplier's list confirmed is stamped with the user who confirms it, not left with the one who changed it before.</summary>
+    <Fact>
+    Public Sub ListaConfirmadaRegistraQuemConfirmou()
+        Dim lista = ListaComItemDoFornecedor(50080)
+        api.Postar("ListaPrecoReferencia/GravarItensPrecoReferenciaForn", $"{{""numero_lista"":{lista},""codigo_fornecedor"":50080,""confirmar_lista"":1,""usralt_ilprf"":""ADM50080"",""listaitemprecoreferencia_forn"":[]}}")
+        Assert.Equal("1 ADM50080", CStr(api.Executar($"SELECT CAST(Status_lprf AS VARCHAR) || ' ' || UsrAlt_lprf FROM ListaPrecoReferForn WHERE NumLista_lprf = {lista} AND CodForn_lprf = 50080")))
+    End Sub
 End Class
