@@ -352,12 +352,17 @@ Partial Public Class GerProspect
             Dim strSQL As New Text.StringBuilder
             Dim objComent As New ProspectComentAcomp
 
-            'Consulta que pega o último número de comentário do acompanhamento
-            strSQL.Append("SELECT TOP 1 Num_pca FROM ProspectComentAcomp ORDER BY Num_pca DESC")
+            Dim parametros As New System.Collections.Specialized.ListDictionary
+            parametros.Add(ProspectComentAcomp.Parameters.NumProsp_ppa, intNumProsp)
+            parametros.Add(ProspectComentAcomp.Parameters.NumGrlc_pca, intNumGrlc)
+            parametros.Add(ProspectComentAcomp.Parameters.NumPgr_pca, intNumPgr)
+            parametros.Add(ProspectComentAcomp.Parameters.NumRlc_pca, intNumRlc)
+            parametros.Add(ProspectComentAcomp.Parameters.NumPpa_pca, intNumAcomp)
 
-            ' The query reads the highest Num_pca across the whole table, not only for the
-            ' given follow-up.
-            Return objComent.LoadSqlRecordset(strSQL.ToString(), Nothing, CommandTypeEnum.adCmdText)
+            'Consulta que pega o último número de comentário do acompanhamento
+            strSQL.Append("SELECT TOP 1 Num_pca FROM ProspectComentAcomp WHERE NumProsp_ppa = @NumProsp_ppa AND NumGrlc_pca = @NumGrlc_pca AND NumPgr_pca = @NumPgr_pca AND NumRlc_pca = @NumRlc_pca AND NumPpa_pca = @NumPpa_pca ORDER BY Num_pca DESC")
+
+            Return objComent.LoadSqlRecordset(strSQL.ToString(), parametros, CommandTypeEnum.adCmdText)
 
         Catch ex As Exception
             Throw

@@ -107,6 +107,14 @@ Public Class ProspectTests
         Assert.Equal(2, CInt(api.Executar("SELECT SUM(NumPgr_ppa) FROM ProspectAcomp WHERE NumProsp_ppa = 10070 AND Num_ppa = 1")))
     End Sub
 
+    ''' <summary>A follow-up's next comment is numbered after its own last comment, whatever other follow-ups hold.</summary>
+    <Fact>
+    Public Sub ComentarioDoAcompanhamentoENumeradoPeloUltimoDoAcompanhamento()
+        api.Executar("INSERT INTO ProspectComentAcomp (NumProsp_ppa, NumGrlc_pca, NumPgr_pca, NumRlc_pca, NumPpa_pca, Num_pca, Comentario_pca) VALUES (70500, 70500, 1, 1, 1, 1, 'Primeiro'), (70501, 70501, 1, 1, 1, 9, 'Outro')")
+        api.Postar("Prospect/GravarComentarioAcompanhamento", "{""num_prosp"":70500,""num_grlc"":70500,""num_pgr"":1,""num_rlc"":1,""num_acomp"":1,""comentario"":""Segundo"",""usuario"":""ana""}")
+        Assert.Equal("2", api.Executar("SELECT Num_pca FROM ProspectComentAcomp WHERE NumProsp_ppa = 70500 AND Comentario_pca = 'Segundo'"))
+    End Sub
+
     ''' <summary>
     ''' A responsible set on a prospect is stored on it with an open history row under the user in capitals (both read
     ''' back); the history row is then closed with a note.
