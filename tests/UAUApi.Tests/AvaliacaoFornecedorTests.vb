@@ -62,6 +62,21 @@ Public Class AvaliacaoFornecedorTests
         Assert.Equal("NF 11115 2 3", api.Executar("SELECT Doc_AvalFor + ' ' + CAST(TipoAval_AvalFor AS VARCHAR) + ' ' + CAST(LocalOrigem_AvalFor AS VARCHAR) FROM AvalFornecedor WHERE Emp_AvalFor = 11114 AND CodPes_AvalFor = 11115 AND Num_AvalFor = 3"))
     End Sub
 
+    ''' <summary>An evaluation by installment sent again as one by process is refused: the route answers false and keeps it.</summary>
+    <Fact>
+    Public Sub AvaliacaoRecusadaRespondeFalse()
+        api.Permitir("SQAVALIACFORNEC")
+        api.Executar("INSERT INTO AvalFornecedor (Num_AvalFor, CodPes_AvalFor, Emp_AvalFor, Doc_AvalFor, Parcela_AvalFor) VALUES (1, 60100, 32759, 'NF 1', 1)")
+        Dim colunas = {"Num_AvalFor:System.Int32:1", "CodPes_AvalFor:System.Int32:60100", "Doc_AvalFor:System.String:""NF 2""", "Obs_AvalFor:System.String:""""",
+            "Resp_AvalFor:System.String:""ANA""", "CodResp_AvalFor:System.Int32:1", "Emp_AvalFor:System.Int32:32759", "CodObr_AvalFor:System.String:""""",
+            "Anexos_AvalFor:System.Int32:0", "Origem_AvalFor:System.String:""COTACAO 1""", "ProcCont_AvalFor:System.Int32:-1", "novoRegistro:System.Boolean:false"}.
+            Select(Function(c) c.Split(":"c))
+        Dim tabela = "[{" & String.Join(",", colunas.Select(Function(c) $"""{c(0)}"":""{c(1)}""")) & "},{" & String.Join(",", colunas.Select(Function(c) $"""{c(0)}"":{c(2)}")) & "}]"
+
+        Assert.Equal("false", api.Postar("AvaliacaoFornecedor/InserirAvaliacaoFornecedor", Newtonsoft.Json.JsonConvert.SerializeObject(New With {.dadosaval_forn_json = tabela})))
+        Assert.Equal("NF 1", api.Executar("SELECT Doc_AvalFor FROM AvalFornecedor WHERE CodPes_AvalFor = 60100 AND Emp_AvalFor = 32759"))
+    End Sub
+
     ''' <summary>A supplier's evaluations of an origin not yet delivered, of one company; delivered ones and other origins are left out.</summary>
     <Fact>
     Public Sub AvaliacoesNaoEntreguesDaOrigem()

@@ -116,6 +116,7 @@ Public Class AvaliacaoFornecedorController
         Dim ger As New GerAvaliacaoFornecedor
         Dim ger_questionario As New GerQuestionario
         Dim avalforinfo As AvalFornecedorInfo
+        Dim sucesso As Boolean = True
         Try
             ' Each row is saved on its own, with no transaction. An exception midway leaves
             ' earlier rows saved and still returns a server error. An empty table saves nothing
@@ -151,9 +152,9 @@ Public Class AvaliacaoFornecedorController
 
                 ' The authenticated user and the row's novoRegistro value are passed through as
                 ' received.
-                ger.GravarDados(avalforinfo, AutenticadorHandler.UsuarioAutenticado, dr("novoRegistro"))
+                sucesso = ger.GravarDados(avalforinfo, AutenticadorHandler.UsuarioAutenticado, dr("novoRegistro")).Sucesso AndAlso sucesso
             Next
-            Return Ok(True)
+            Return Ok(sucesso)
         Catch ex As Exception
             Return ResponseHandler.ServerError(ex, "")
         End Try
