@@ -270,7 +270,7 @@ Public Class AtendimentoTests
         api.Executar("INSERT INTO UnidadePer (Empresa_unid, Prod_unid, NumPer_unid, Obra_unid, Vendido_unid, Identificador_unid) VALUES (32759, 62100, 1, 'H62A', 0, 'SL-A'), (32761, 62100, 1, 'H62B', 0, 'SL-B')")
         api.Executar("INSERT INTO UnidadeProprietario (Empresa_unp, Prod_unp, NumPer_unp, CodPes_unp) VALUES (32759, 62100, 1, 62100)")
 
-        Try ' company 32759 goes at the end, as FiscalTests inserts it plainly
+        Try ' company 32759 goes at the end, as FiscalTests and PropostaTests use it too
             Assert.Equal("32759|H62A", String.Join("|", JArray.Parse(api.Postar("Atendimento/ConsultarEmpreendimentosCliente", "{""cod_pessoa"":62100}"))(0)("MyTable").Skip(1).Select(Function(l) CStr(l("EmpObra")))))
             Assert.Empty(JArray.Parse(api.Postar("Atendimento/ConsultarUnidadesDoEmpreendimentoCliente", "{""cod_pessoa"":62100,""empresa"":32761,""obra"":""H62B""}"))(0)("MyTable").Skip(1))
         Finally

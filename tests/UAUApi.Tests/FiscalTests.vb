@@ -105,7 +105,8 @@ Public Class FiscalTests
     <Fact>
     Public Sub LancamentosComInvestidasSemPermissaoSaoRecusados()
         api.Permitir("CLIMPDADOS")
-        api.Executar("INSERT INTO Empresas (Codigo_emp, Desc_emp) VALUES (32759, 'Contabil 32759'), (32760, 'Investida 32760')")
+        api.Executar("INSERT INTO Empresas (Codigo_emp, Desc_emp) SELECT 32759, 'Contabil 32759' WHERE NOT EXISTS (SELECT 1 FROM Empresas WHERE Codigo_emp = 32759)")
+        api.Executar("INSERT INTO Empresas (Codigo_emp, Desc_emp) SELECT 32760, 'Investida 32760' WHERE NOT EXISTS (SELECT 1 FROM Empresas WHERE Codigo_emp = 32760)")
         api.Executar("INSERT INTO Empresas (Codigo_emp, Desc_emp) SELECT 32761, 'Empresa 32761' WHERE NOT EXISTS (SELECT 1 FROM Empresas WHERE Codigo_emp = 32761)")
         api.Executar("INSERT INTO Obras (Empresa_obr, Cod_obr, Descr_obr) VALUES (32759, 'LF60', 'Sede')")
         api.Executar("INSERT INTO ObrUsr (Emp_uo, Obr_uo, Usr_uo) VALUES (32759, 'LF60', '')")
