@@ -34,4 +34,14 @@ Public Class SubGrupoPatTests
         api.Postar("SubGrupoPat/ExcluirSubGrupoPatrimonio", "{""codigosubgrupo_pat"":22000}")
         Assert.Equal(0, CInt(api.Executar("SELECT COUNT(*) FROM SubGrupoPatrimonio WHERE Codigo_SubGrPat = 22000")))
     End Sub
+
+    ''' <summary>A subgroup sent with its operation named (Inclusao) is added, as with the code 8.</summary>
+    <Fact>
+    Public Sub SubGrupoComOperacaoPeloNomeEIncluido()
+        api.Executar("INSERT INTO GrupoPatrimonio (Codigo_GrPat, Descricao_GrPat) VALUES (65100, 'Guindastes')")
+        api.Postar("SubGrupoPat/GravarSubGrupoPatrimonio", "{""tipo_operacao"":""Inclusao"",""infosubgrupo_pat"":{""codigo_subgrpat"":65100,""descricao_subgrpat"":""Torre""," &
+            """codgrpat_subgrpat"":65100,""dataalt_subgrpat"":""2024-03-01"",""usralt_subgrpat"":""U65100""}}")
+
+        Assert.Equal("Torre", CStr(api.Executar("SELECT Descricao_SubGrPat FROM SubGrupoPatrimonio WHERE Codigo_SubGrPat = 65100 AND CodGrPat_SubGrPat = 65100")))
+    End Sub
 End Class

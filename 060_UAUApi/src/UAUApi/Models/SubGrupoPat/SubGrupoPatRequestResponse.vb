@@ -1,13 +1,13 @@
 Namespace UAUApi.Models.SubGrupoPat
     Public Enum EnumPermissaoUAU
-        SemAcesso = 0           ' - Sem acesso 
-        Consulta                ' - Consulta 
-        Emissao                 ' - Emissão 
-        Inclusao                ' - Inclusão 
-        Alteracao               ' - Alteração 
-        Exclusao                ' - Exclusão 
-        Autorizacao_Aprovacao   ' - Autorização/Aprovação 
-        SemValorAtribuido       ' - Sem valor atribuído 
+        SemAcesso = 1           ' - Sem acesso 
+        Consulta = 2            ' - Consulta 
+        Emissao = 4             ' - Emissão 
+        Inclusao = 8            ' - Inclusão 
+        Alteracao = 16          ' - Alteração 
+        Exclusao = 32           ' - Exclusão 
+        Autorizacao_Aprovacao = 64 ' - Autorização/Aprovação 
+        SemValorAtribuido = -1  ' - Sem valor atribuído 
     End Enum
 
     Public Enum ConsultarPor
