@@ -37,4 +37,12 @@ Public Class GrupoPatrimonioTests
         Assert.Equal({22012}, codigos(0, "22012"))
         Assert.Equal({22010, 22011}, codigos(1, "Frota 2201").OrderBy(Function(c) c))
     End Sub
+
+    ''' <summary>A group sent with its operation named (Inclusao) is added, as with the code 8.</summary>
+    <Fact>
+    Public Sub GrupoComOperacaoPeloNomeEIncluido()
+        api.Postar("GrupoPatrimonio/GravarGrupoPatrimonio", "{""tipo_operacao"":""Inclusao"",""infogrupo_pat"":{""codigo_grpat"":65110,""descricao_grpat"":""Britadores"",""dataalt_grpat"":""2024-03-01"",""usralt_grpat"":""U65110""}}")
+
+        Assert.Equal("Britadores", CStr(api.Executar("SELECT Descricao_GrPat FROM GrupoPatrimonio WHERE Codigo_GrPat = 65110")))
+    End Sub
 End Class
