@@ -72,4 +72,12 @@ Public Class MarcaModeloTests
 
         Assert.Equal(0, CInt(api.Executar("SELECT COUNT(*) FROM MarcaModelo WHERE Codigo_marc = 'M70000'")))
     End Sub
+
+    ''' <summary>A brand sent with its operation named (Inclusao) is added, as with the code 8.</summary>
+    <Fact>
+    Public Sub MarcaComOperacaoPeloNomeEIncluida()
+        api.Postar("MarcaModelo/GravarMarca", "{""tipo_operacao"":""Inclusao"",""dados_marca"":{""codigo_marc"":""M65120"",""desc_marc"":""Liebherr""}}")
+
+        Assert.Equal("Liebherr", CStr(api.Executar("SELECT Desc_marc FROM MarcaModelo WHERE Codigo_marc = 'M65120'")))
+    End Sub
 End Class

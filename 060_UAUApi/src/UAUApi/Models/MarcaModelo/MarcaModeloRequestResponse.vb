@@ -1,17 +1,17 @@
 Namespace UAUApi.Models.MarcaModelo
     ''' <summary>
-    ''' Sequential 0 to 7 with SemValorAtribuido at 7. Unlike Seguranca.EnumPermissaoUAU, these are
-    ''' not bit values.
+    ''' The codes of Comp's EnumPermissaoUAU (powers of two, SemValorAtribuido -1), to which the route
+    ''' hands the value, as Seguranca.EnumPermissaoUAU has them.
     ''' </summary>
     Public Enum EnumPermissaoUAU
-        SemAcesso = 0           ' - Sem acesso 
-        Consulta                ' - Consulta 
-        Emissao                 ' - Emissão 
-        Inclusao                ' - Inclusão 
-        Alteracao               ' - Alteração 
-        Exclusao                ' - Exclusão 
-        Autorizacao_Aprovacao   ' - Autorização/Aprovação 
-        SemValorAtribuido       ' - Sem valor atribuído 
+        SemAcesso = 1           ' - Sem acesso 
+        Consulta = 2            ' - Consulta 
+        Emissao = 4             ' - Emissão 
+        Inclusao = 8            ' - Inclusão 
+        Alteracao = 16          ' - Alteração 
+        Exclusao = 32           ' - Exclusão 
+        Autorizacao_Aprovacao = 64 ' - Autorização/Aprovação 
+        SemValorAtribuido = -1  ' - Sem valor atribuído 
     End Enum
 
     Public Enum ConsultarPor
