@@ -75,4 +75,13 @@ Public Class RevisaoGeralTests
         Assert.Equal({"Filtro Motores 22200 Peca", "Oleo Motores 22200 Litro"}, itens(0))
         Assert.Equal({"Filtro Motores 22200 Peca"}, itens(1))
     End Sub
+
+    ''' <summary>A revision sent with its operation named (Inclusao) is added, as with the code 8.</summary>
+    <Fact>
+    Public Sub RevisaoComOperacaoPeloNomeEIncluida()
+        api.Postar("RevisaoGeral/GravarRevisaoGeral", "{""tipo_operacao"":""Inclusao"",""dados_revisao"":{""descricao_revger"":""Revisao 65130""," &
+            """frequtilizacao_revger"":6513,""antutilizacao_revger"":50,""dataalt_revger"":""2024-03-01"",""usralt_revger"":""U65130""}}")
+
+        Assert.Equal(1, CInt(api.Executar("SELECT COUNT(*) FROM RevisaoGeral WHERE Descricao_RevGer = 'Revisao 65130'")))
+    End Sub
 End Class

@@ -1,17 +1,17 @@
 Namespace UAUApi.Models.RevisaoGeral
 
     ''' <summary>
-    ''' Sequential 0 to 7, unlike the power-of-two EnumPermissaoUAU in Seguranca.
+    ''' The codes of Comp's EnumPermissaoUAU (powers of two), to which the route hands the value, as in Seguranca.
     ''' </summary>
     Public Enum EnumPermissaoUAU
-        SemAcesso = 0           ' - Sem acesso 
-        Consulta                ' - Consulta 
-        Emissao                 ' - Emissão 
-        Inclusao                ' - Inclusão 
-        Alteracao               ' - Alteração 
-        Exclusao                ' - Exclusão 
-        Autorizacao_Aprovacao   ' - Autorização/Aprovação 
-        SemValorAtribuido       ' - Sem valor atribuído 
+        SemAcesso = 1           ' - Sem acesso 
+        Consulta = 2            ' - Consulta 
+        Emissao = 4             ' - Emissão 
+        Inclusao = 8            ' - Inclusão 
+        Alteracao = 16          ' - Alteração 
+        Exclusao = 32           ' - Exclusão 
+        Autorizacao_Aprovacao = 64 ' - Autorização/Aprovação 
+        SemValorAtribuido = -1  ' - Sem valor atribuído 
     End Enum
 
     ''' <summary>
