@@ -87,4 +87,14 @@ Public Class RevisaoPatrimonioTests
             "{""tipo_consulta"":1,""numero_patrimonio"":70000,""codigo_revisao"":70000,""codigo_item"":70002}"))(0).First.First.Skip(1)
         Assert.Equal({"70002"}, linhas.Select(Function(l) CStr(l("CodIns_ItensRevPat"))))
     End Sub
+
+    ''' <summary>An asset's revision sent with its operation named (Inclusao) is added, as with the code 8.</summary>
+    <Fact>
+    Public Sub RevisaoDoAtivoComOperacaoPeloNomeEIncluida()
+        api.Executar("INSERT INTO RevisaoGeral (Codigo_RevGer, Descricao_RevGer) VALUES (65140, 'Revisao 65140')")
+        api.Postar("RevisaoPatrimonio/GravarDadosRevisaoPatrimonio", "{""tipo_operacao"":""Inclusao"",""dados_revisao"":{""numpat_revpat"":65140," &
+            """codrevger_revpat"":65140,""frequtilizacao_revpat"":250,""antutilizacao_revpat"":20,""datainicial_revpat"":""2024-03-01"",""dataalt_revpat"":""2024-03-01""}}")
+
+        Assert.Equal(1, CInt(api.Executar("SELECT COUNT(*) FROM RevisaoPatrimonio WHERE NumPat_RevPat = 65140 AND CodRevGer_RevPat = 65140")))
+    End Sub
 End Class

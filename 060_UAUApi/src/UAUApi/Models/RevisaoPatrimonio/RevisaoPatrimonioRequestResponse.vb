@@ -1,17 +1,17 @@
 Namespace UAUApi.Models.RevisaoPatrimonio
 
     ''' <summary>
-    ''' Sequential 0 to 7, so SemValorAtribuido is 7, not -1.
+    ''' The codes of Comp's EnumPermissaoUAU (powers of two, SemValorAtribuido -1), to which the route hands the value.
     ''' </summary>
     Public Enum EnumPermissaoUAU
-        SemAcesso = 0           ' - Sem acesso 
-        Consulta                ' - Consulta 
-        Emissao                 ' - Emissão 
-        Inclusao                ' - Inclusão 
-        Alteracao               ' - Alteração 
-        Exclusao                ' - Exclusão 
-        Autorizacao_Aprovacao   ' - Autorização/Aprovação 
-        SemValorAtribuido       ' - Sem valor atribuído 
+        SemAcesso = 1           ' - Sem acesso 
+        Consulta = 2            ' - Consulta 
+        Emissao = 4             ' - Emissão 
+        Inclusao = 8            ' - Inclusão 
+        Alteracao = 16          ' - Alteração 
+        Exclusao = 32           ' - Exclusão 
+        Autorizacao_Aprovacao = 64 ' - Autorização/Aprovação 
+        SemValorAtribuido = -1  ' - Sem valor atribuído 
     End Enum
 
     Public Enum ConsultarPor
