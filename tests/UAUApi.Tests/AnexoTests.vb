@@ -90,6 +90,8 @@ Public Class AnexoTests
         "SELECT 'COMPOSICOES', 'Composicoes', 'Anexos_comp', '', 'Cod_comp' WHERE NOT EXISTS (SELECT 1 FROM AnexoChaveVinculo WHERE Constante_acv = 'COMPOSICOES')"
     Private Const VinculoPessoas = "INSERT INTO AnexoChaveVinculo (Constante_acv, Tabela_acv, CampoAnexo_acv, CampoEmpresa_acv, Chave_acv) " &
         "SELECT 'PESSOAS', 'Pessoas', 'Anexos_pes', '', 'Cod_pes' WHERE NOT EXISTS (SELECT 1 FROM AnexoChaveVinculo WHERE Constante_acv = 'PESSOAS')"
+    Private Const VinculoObras = "INSERT INTO AnexoChaveVinculo (Constante_acv, Tabela_acv, CampoAnexo_acv, CampoEmpresa_acv, Chave_acv) " &
+        "SELECT 'OBRAS60000', 'Obras', 'Anexos_obr', 'Empresa_obr', 'Cod_obr' WHERE NOT EXISTS (SELECT 1 FROM AnexoChaveVinculo WHERE Constante_acv = 'OBRAS60000')"
 
     ''' <summary>
     ''' Updating the links of a key marks the comment bit (1) on its record's attachment column while a comment of the key is
@@ -120,6 +122,17 @@ Public Class AnexoTests
 
         api.Postar("Anexo/AtualizarVinculos", "{""tipo_anexo"":1,""chave"":""DIARIO70000 D7000-02/05/2024"",""separarchave_empresa"":false,""pode_executar"":true}")
         Assert.Equal(1, CInt(api.Executar("SELECT SUM(Anexos_dob * (Num_dob - 69999)) FROM DiarioObra WHERE Obra_dob = 'D7000'")))
+    End Sub
+
+    ''' <summary>Updating the links of a key in the company sent marks the comment bit on that company's record alone.</summary>
+    <Fact>
+    Public Sub VinculoDeComentarioMarcadoNoRegistroDaEmpresa()
+        api.Executar(VinculoObras)
+        api.Executar("INSERT INTO Obras (Empresa_obr, Cod_obr, Descr_obr, Anexos_obr) VALUES (32759, 'H60B', 'B', 0), (32760, 'H60B', 'B', 0)")
+        api.Executar("INSERT INTO Comentario (NumDoc_Com, User_Com, DataHora_Com, Tipo_Com, UsrLogin_Com, CodGrupo_Com, Empresa_Com, Comentario_Com, Excluido_Com) VALUES ('OBRAS60000 H60B', 'ANA', '2024-05-02', 0, '', '', 32759, 'Ver', 0)")
+
+        api.Postar("Anexo/AtualizarVinculos", "{""tipo_anexo"":1,""chave"":""OBRAS60000 H60B"",""empresa"":""32759"",""separarchave_empresa"":false,""pode_executar"":true}")
+        Assert.Equal(1, CInt(api.Executar("SELECT SUM(Anexos_obr * (Empresa_obr - 32758)) FROM Obras WHERE Cod_obr = 'H60B'")))
     End Sub
 
     ''' <summary>

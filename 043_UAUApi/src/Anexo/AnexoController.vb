@@ -34,11 +34,11 @@ Namespace Anexo
                     request.chave = ger.RetornarConstanteValor(request.chave, GerAnexo.TipoValor.ValorChave, True)
                     empresa = ger.RetornarConstanteValor(request.chave, GerAnexo.TipoValor.ValorEmpresa, False)
                 Else
-                    empresa = request.chave
+                    empresa = request.empresa
                 End If
 
 
-                Return Ok(ger.AtualizarVinculos(request.tipo_anexo, empresa, request.chave, request.pode_executar))
+                Return Ok(ger.AtualizarVinculos(request.tipo_anexo, request.chave, empresa, request.pode_executar))
             Catch ex As Exception
                 Return ResponseHandler.ServerError(ex, "")
             End Try
