@@ -160,6 +160,16 @@ Public Class AnexoTests
         Assert.Equal({"true", "false"}, {existe("COMPOSICOES C16006"), existe("COMPOSICOES C16099")})
     End Sub
 
+    ''' <summary>A key whose linked table has a company column is found in the company sent, and not in another.</summary>
+    <Fact>
+    Public Sub RegistroDaChaveExisteNaEmpresaInformada()
+        api.Executar(VinculoObras)
+        api.Executar("INSERT INTO Obras (Empresa_obr, Cod_obr, Descr_obr) VALUES (32759, 'H60A', 'A')")
+        Dim existe = Function(empresa As String) api.Postar("Anexo/VerificarExistenciaRegistro", "{""chave"":""OBRAS60000 H60A"",""empresa"":""" & empresa & """,""separarchave_empresa"":false}")
+
+        Assert.Equal({"true", "false"}, {existe("32759"), existe("32760")})
+    End Sub
+
     ''' <summary>A base64 image is written in the attachment folder under its name and extension and linked to its key.</summary>
     <Fact>
     Public Sub ImagemBase64GravadaNaPastaEVinculada()

@@ -57,11 +57,11 @@ Namespace Anexo
                     request.chave = ger.RetornarConstanteValor(request.chave, GerAnexo.TipoValor.ValorChave, True)
                     empresa = ger.RetornarConstanteValor(request.chave, GerAnexo.TipoValor.ValorEmpresa, False)
                 Else
-                    empresa = request.chave
+                    empresa = request.empresa
                 End If
 
 
-                Return Ok(ger.VerificarExistenciaRegistro(empresa, request.chave))
+                Return Ok(ger.VerificarExistenciaRegistro(request.chave, empresa))
             Catch ex As Exception
                 Return ResponseHandler.ServerError(ex, "")
             End Try
