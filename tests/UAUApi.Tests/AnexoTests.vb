@@ -135,6 +135,17 @@ Public Class AnexoTests
         Assert.Equal(1, CInt(api.Executar("SELECT SUM(Anexos_obr * (Empresa_obr - 32758)) FROM Obras WHERE Cod_obr = 'H60B'")))
     End Sub
 
+    ''' <summary>Updating the links of a key sent with its company at its end, to be split off, marks that company's record alone.</summary>
+    <Fact>
+    Public Sub VinculoDeChaveComEmpresaSeparadaMarcado()
+        api.Executar(VinculoObras)
+        api.Executar("INSERT INTO Obras (Empresa_obr, Cod_obr, Descr_obr, Anexos_obr) VALUES (32759, 'H60D', 'D', 0), (32760, 'H60D', 'D', 0)")
+        api.Executar("INSERT INTO Comentario (NumDoc_Com, User_Com, DataHora_Com, Tipo_Com, UsrLogin_Com, CodGrupo_Com, Empresa_Com, Comentario_Com, Excluido_Com) VALUES ('OBRAS60000 H60D', 'ANA', '2024-05-02', 0, '', '', 32759, 'Ver', 0)")
+
+        api.Postar("Anexo/AtualizarVinculos", "{""tipo_anexo"":1,""chave"":""OBRAS60000 H60D-32759"",""separarchave_empresa"":true,""pode_executar"":true}")
+        Assert.Equal(1, CInt(api.Executar("SELECT SUM(Anexos_obr * (Empresa_obr - 32758)) FROM Obras WHERE Cod_obr = 'H60D'")))
+    End Sub
+
     ''' <summary>
     ''' The comments of a key that aren't deleted, narrowed to a company and a kind when given: listed with their text, and
     ''' counted.
