@@ -181,6 +181,16 @@ Public Class AnexoTests
         Assert.Equal({"true", "false"}, {existe("32759"), existe("32760")})
     End Sub
 
+    ''' <summary>A key sent with its company at its end, to be split off, is found in that company's record, and not in another.</summary>
+    <Fact>
+    Public Sub RegistroDaChaveComEmpresaSeparadaExiste()
+        api.Executar(VinculoObras)
+        api.Executar("INSERT INTO Obras (Empresa_obr, Cod_obr, Descr_obr) VALUES (32759, 'H60C', 'C')")
+        Dim existe = Function(chave As String) api.Postar("Anexo/VerificarExistenciaRegistro", "{""chave"":""" & chave & """,""separarchave_empresa"":true}")
+
+        Assert.Equal({"true", "false"}, {existe("OBRAS60000 H60C-32759"), existe("OBRAS60000 H60C-32760")})
+    End Sub
+
     ''' <summary>A base64 image is written in the attachment folder under its name and extension and linked to its key.</summary>
     <Fact>
     Public Sub ImagemBase64GravadaNaPastaEVinculada()

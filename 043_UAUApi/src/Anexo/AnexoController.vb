@@ -54,8 +54,8 @@ Namespace Anexo
                 Dim ger As New GerAnexo
                 Dim empresa As String = ""
                 If ger.TemCampoEmpresa(request.chave) And request.separarchave_empresa Then
-                    request.chave = ger.RetornarConstanteValor(request.chave, GerAnexo.TipoValor.ValorChave, True)
-                    empresa = ger.RetornarConstanteValor(request.chave, GerAnexo.TipoValor.ValorEmpresa, False)
+                    empresa = ger.RetornarConstanteValor(request.chave, GerAnexo.TipoValor.ValorEmpresa, True)
+                    request.chave = ger.RetornarConstanteValor(request.chave, GerAnexo.TipoValor.ConstChaveSemEmpresa, True)
                 Else
                     empresa = request.empresa
                 End If
