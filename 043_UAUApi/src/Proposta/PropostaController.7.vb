@@ -38,6 +38,7 @@ Partial Public Class PropostaController
                 objPropostaCapInfo.NumTipoCap_pcap = itemCap.tipoCap
                 objPropostaCapInfo.CAP_pcap = itemCap.codigoCAP
                 objPropostaCap.AddNew(objPropostaCapInfo)
+                objPropostaCap.DefaultView.Filter = ""
             Next
             Return objPropostaCap
         Catch ex As Exception
