@@ -455,4 +455,28 @@ Public Class ProspectTests
                                               """qtd_registros"": 10, ""num_pagina"": 1, ""order_by"": ""Num_ppt ASC"", ""todos_prospect"": true}"))
         Assert.Equal("1: 45601", $"{pagina("totalRegistros")}: {String.Join(",", pagina("prospects").Select(Function(p) CStr(p("Num_ppt"))))}")
     End Sub
+
+    ''' <summary>A prospect's interest sent with an unregistered product before a registered one is refused, naming the unregistered product.</summary>
+    <Fact>
+    Public Sub InteresseComProdutoNaoCadastradoAntesDeOutroRecusado()
+        api.Permitir("CRPROSPECT")
+        api.Permitir("CRPROSPECTIMOVEL")
+        For Each comando In {
+            "INSERT INTO CanalComunicacao (Num_Ccm, Descr_Ccm, AtInat_Ccm) VALUES (45800, 'Site', 0)",
+            "INSERT INTO Prospect (Num_ppt, Nome_ppt, Tipo_ppt, DataCad_ppt, UsrCad_ppt, NumCcm_ppt, CPF_ppt) VALUES (45800, 'Lia Dias', 0, '2024-05-02', 'ANA', 45800, '45800458073')",
+            "INSERT INTO PrdSrv (NumProd_psc, Descricao_psc) VALUES (45800, 'Sala 45800')",
+            "INSERT INTO Pessoas (Cod_pes, Nome_pes, Tipo_pes) VALUES (45802, 'Rui Vendas', 0)"}
+            api.Executar(comando)
+        Next
+        Dim resposta = api.Cliente.PostAsync("api/v1/Prospect/GravarProspect", New StringContent(JsonConvert.SerializeObject(New With {
+            .prospect = New With {.numeroProspect = 45800, .nomeProspect = "Lia Dias", .naturezaJuridica = 0, .cpfCnpj = "45800458073", .canalComunicacao = 45800,
+                .dataCadastro = "2024-05-02", .usuarioCadastro = "ANA", .numeroResponsavel = 45802},
+            .permitirResponsavelSemEstrutura = True, .prospectTelefones = {New With {.ddd = "62", .telefone = "32224580", .tipoTelefone = 0, .principal = True}},
+            .prospectInteresse = New With {.numeroInteresse = 0, .dataCadastro = "2024-05-03", .interessadoEm = 1, .faixaPrecoInicial = 100000, .faixaPrecoFinal = 200000},
+            .prospectInteresseProdutos = {New With {.numeroProduto = 45801}, New With {.numeroProduto = 45800}}}), Text.Encoding.UTF8, "application/json")).Result
+
+        Assert.Equal(Net.HttpStatusCode.BadRequest, resposta.StatusCode)
+        Assert.Contains("O código do produto [45801] do interesse do prospect não está cadastrado.", resposta.Content.ReadAsStringAsync().Result)
+        Assert.Equal(0L, CLng(api.Executar("SELECT COUNT(*) FROM ProspectInteresseProduto WHERE NumPpt_pip = 45800")))
+    End Sub
 End Class

@@ -357,6 +357,7 @@ Namespace Prospect
                         ' Rows are added in the order of the incoming list, and duplicates are
                         ' kept as separate rows.
                         interesseProduto.AddNew(prospectInteresseProdutoInfo)
+                        interesseProduto.DefaultView.Filter = ""
                     Next
                 End If
                 Return interesseProduto
