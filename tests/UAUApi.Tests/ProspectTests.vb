@@ -479,4 +479,30 @@ Public Class ProspectTests
         Assert.Contains("O código do produto [45801] do interesse do prospect não está cadastrado.", resposta.Content.ReadAsStringAsync().Result)
         Assert.Equal(0L, CLng(api.Executar("SELECT COUNT(*) FROM ProspectInteresseProduto WHERE NumPpt_pip = 45800")))
     End Sub
+
+    ''' <summary>A prospect's interest sent with an unregistered city before a registered one is refused, naming the unregistered city.</summary>
+    <Fact>
+    Public Sub InteresseComCidadeNaoCadastradaAntesDeOutraRecusado()
+        api.Permitir("CRPROSPECT")
+        api.Permitir("CRPROSPECTIMOVEL")
+        For Each comando In {
+            "INSERT INTO CanalComunicacao (Num_Ccm, Descr_Ccm, AtInat_Ccm) VALUES (45810, 'Site', 0)",
+            "INSERT INTO Prospect (Num_ppt, Nome_ppt, Tipo_ppt, DataCad_ppt, UsrCad_ppt, NumCcm_ppt, CPF_ppt) VALUES (45810, 'Ana Dias', 0, '2024-05-02', 'ANA', 45810, '45810458190')",
+            "INSERT INTO PrdSrv (NumProd_psc, Descricao_psc) VALUES (45810, 'Sala 45810')",
+            "INSERT INTO Cidades (Num_cid, Desc_cid, DescUF_cid) VALUES (45810, 'Goiania', 'GO')",
+            "INSERT INTO Pessoas (Cod_pes, Nome_pes, Tipo_pes) VALUES (45812, 'Rui Vendas', 0)"}
+            api.Executar(comando)
+        Next
+        Dim resposta = api.Cliente.PostAsync("api/v1/Prospect/GravarProspect", New StringContent(JsonConvert.SerializeObject(New With {
+            .prospect = New With {.numeroProspect = 45810, .nomeProspect = "Ana Dias", .naturezaJuridica = 0, .cpfCnpj = "45810458190", .canalComunicacao = 45810,
+                .dataCadastro = "2024-05-02", .usuarioCadastro = "ANA", .numeroResponsavel = 45812},
+            .permitirResponsavelSemEstrutura = True, .prospectTelefones = {New With {.ddd = "62", .telefone = "32224581", .tipoTelefone = 0, .principal = True}},
+            .prospectInteresse = New With {.numeroInteresse = 0, .dataCadastro = "2024-05-03", .interessadoEm = 1, .faixaPrecoInicial = 100000, .faixaPrecoFinal = 200000},
+            .prospectInteresseProdutos = {New With {.numeroProduto = 45810}},
+            .prospectInteresseBairros = {New With {.numeroCidade = 45819}, New With {.numeroCidade = 45810}}}), Text.Encoding.UTF8, "application/json")).Result
+
+        Assert.Equal(Net.HttpStatusCode.BadRequest, resposta.StatusCode)
+        Assert.Contains("A cidade [45819] do interesse não está cadastrada.", resposta.Content.ReadAsStringAsync().Result)
+        Assert.Equal(0L, CLng(api.Executar("SELECT COUNT(*) FROM ProspectInteresseBairro WHERE NumPpt_pib = 45810")))
+    End Sub
 End Class

@@ -405,6 +405,7 @@ Namespace Prospect
 
                         End With
                         interesseBairro.AddNew(prospectInteresseBairroInfo)
+                        interesseBairro.DefaultView.Filter = ""
                         num += 1
                     Next
                 End If
