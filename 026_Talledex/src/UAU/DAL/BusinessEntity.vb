@@ -402,10 +402,22 @@ Namespace UAU.DAL
         ''' transaction. habilitaResync reads each added row back (identity and default values).
         ''' </summary>
         Public Sub Save(Optional ByVal habilitaResync As Boolean = False)
-            Update(habilitaResync)
+            _salvando = True
+            Try
+                Update(habilitaResync)
+            Finally
+                _salvando = False
+            End Try
         End Sub
 
-        ''' <summary>What Save does; views override it to refuse.</summary>
+        ''' <summary>Set while Save runs Update: only then is an added row inserted.</summary>
+        Private _salvando As Boolean
+
+        ''' <summary>
+        ''' What Save does, but an added row is written as an UPDATE of the row with its key: the callers AddNew(info)
+        ''' on a set not loaded the rows they change and write them with Update, the new ones with Save. Views override
+        ''' it to refuse.
+        ''' </summary>
         Public Overridable Sub Update(Optional ByVal habilitaResyncCommand As Boolean = False)
             Dim habilitaResync As Boolean = habilitaResyncCommand
             If Not IsOpen Then Return
@@ -418,6 +430,7 @@ Namespace UAU.DAL
                 While Not _view.EOF
                     Dim cmd As UAUADODB.Command
                     Dim status As Integer = _view.Status
+                    If Not _salvando Then status = status And Not UAUADODB.RecordStatusEnum.adRecNew
                     If (status And UAUADODB.RecordStatusEnum.adRecNew) <> 0 Then
                         cmd = GetInsertCommand()
                     ElseIf (status And UAUADODB.RecordStatusEnum.adRecDeleted) <> 0 Then
