@@ -339,6 +339,14 @@ Public Class AtendimentoTests
         Assert.Equal("""""", api.Postar("Atendimento/RetornaUsrResponsavelAtendAuto", "{""acao"":14001}"))
     End Sub
 
+    ''' <summary>An action sent by its name reads the configuration stored under its code: GeracaoCartaCobranca is action 13, as the component numbers it.</summary>
+    <Fact>
+    Public Sub AcaoPorNomeLeSeuCodigo()
+        api.Executar("INSERT INTO ConfigAtendimentoAutomatico (NumAcao_caa, CodigoCger_caa, NumCcm_caa, GerarAtdEncerrado_caa, DescrAtd_caa, UsrResp_caa) VALUES (13, 'AT45000', 45000, 0, 'Carta 45000', 'car45')")
+
+        Assert.Equal("""car45""", api.Postar("Atendimento/RetornaUsrResponsavelAtendAuto", "{""acao"":""GeracaoCartaCobranca""}"))
+    End Sub
+
     ''' <summary>The web's service configuration is the first stored one, with the category view read as off when it was never set.</summary>
     <Fact>
     Public Sub ConfiguracaoDoAtendimentoWeb()

@@ -18,19 +18,19 @@ Namespace UAUApi.Models.Atendimento
     End Enum
 
     Public Enum AcaoAtendimento
-        boleto
-        boletoAvulso
-        extCliente
-        IRPF
-        segViaBoleto
-        boletoUAUWEB
-        extClienteUAUWEB
-        segViaBoletoUAUWEB
-        valoresPagosUAUWEB
-        EnvResumoAtdCliente
-        EnvSMSInfoUAU
-        EnvEmailInfoUAU
-        GeracaoCartaCobranca
+        boleto = 1
+        boletoAvulso = 2
+        extCliente = 3
+        IRPF = 4
+        segViaBoleto = 5
+        boletoUAUWEB = 6
+        extClienteUAUWEB = 7
+        segViaBoletoUAUWEB = 8
+        valoresPagosUAUWEB = 9
+        EnvResumoAtdCliente = 10
+        EnvSMSInfoUAU = 11
+        EnvEmailInfoUAU = 12
+        GeracaoCartaCobranca = 13
     End Enum
 
     Public Enum StatusPendencia
