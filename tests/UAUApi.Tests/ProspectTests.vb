@@ -367,6 +367,13 @@ Public Class ProspectTests
         Assert.Equal("Av Trabalho Loja Sul", $"{linha("Endereco_pend")} {linha("NomeEmp_pend")}")
     End Sub
 
+    ''' <summary>The additional data sent are saved under the prospect they name.</summary>
+    <Fact>
+    Public Sub DadosAdicionaisSaoGravadosNoProspect()
+        api.Postar("Prospect/GravarDadosAdicionais", "{""prospectfis_info"": {""numeroProspect"": 65200, ""sexo"": 2}, ""atualizar_pessoas"": false, ""usuario_logado"": ""ana""}")
+        Assert.Equal(2, CInt(api.Executar("SELECT Sexo_ppf FROM ProspectFis WHERE NumPpt_ppf = 65200")))
+    End Sub
+
     ''' <summary>A phone held by another person is told apart (OutraPessoa, 3) when the request names the prospect's own person.</summary>
     <Fact>
     Public Sub TelefoneDeOutraPessoaEApontadoComAPessoaDoProspect()

@@ -187,7 +187,9 @@ Namespace Prospect
             Try
                 Using gerProspect As New GerProspect
 
-                    gerProspect.TrataPreenchimentoProspFis(Utilitarios.ConvertModelOrInfo(Of ProspectFisInfo)(request.prospectfis_info, Nothing))
+                    Dim prospectFisInfo = PreencheDadosProspectFis(request.prospectfis_info, request.prospectfis_info.numeroProspect.GetValueOrDefault)
+                    gerProspect.TrataPreenchimentoProspFis(prospectFisInfo)
+                    gerProspect.GravarDadosAdicionais(prospectFisInfo, request.atualizar_pessoas, request.usuario_logado)
 
                 End Using
 
