@@ -54,7 +54,7 @@ Namespace Proposta
                 If Not IsDBNull(campos("IndicePrecoPosObra_pven").Value) Then proposta.IndicePrecoPosObraRec = CByte(campos("IndicePrecoPosObra_pven").Value)
                 If Not IsDBNull(campos("JurContrato_pven").Value) Then proposta.jurosContrato = CByte(campos("JurContrato_pven").Value)
                 If Not IsDBNull(campos("JuroAtrasoMensal_pven").Value) Then proposta.juroAtrasoMensal = CBool(campos("JuroAtrasoMensal_pven").Value)
-                If Not IsDBNull(campos("JurosAnualPercent_pven").Value) Then proposta.JurosAnualPercentualRec = CByte(campos("JurosAnualPercent_pven").Value)
+                If Not IsDBNull(campos("JurosAnualPercent_pven").Value) Then proposta.JurosAnualPercentualRec = CDbl(campos("JurosAnualPercent_pven").Value)
                 If Not IsDBNull(campos("JurosAnual_pven").Value) Then proposta.jurosAnual = CByte(campos("JurosAnual_pven").Value)
                 If Not IsDBNull(campos("Juros_pven").Value) Then proposta.juros = CDbl(campos("Juros_pven").Value)
                 If Not IsDBNull(campos("MetodoAmortizacao_pven").Value) Then proposta.MetodoAmortizacaoRec = CByte(campos("MetodoAmortizacao_pven").Value)

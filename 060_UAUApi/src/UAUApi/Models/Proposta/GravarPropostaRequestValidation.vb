@@ -103,8 +103,8 @@ GreaterThanOrEqualTo(CByte(0)).WithMessage("O valor do campo Aplicação do juro
             ' Unlike the coded fields above, 0 is accepted here, so a proposal with no interest
             ' passes. The upper limit is 100.
             Call RuleFor(Function(x) x.proposta.JurosAnualPercentualRec).Cascade(CascadeMode.StopOnFirstFailure).
-            GreaterThanOrEqualTo(CByte(0)).WithMessage("O valor do campo  deve ser maior ou igual a 0.").
-            InclusiveBetween(CByte(0), CByte(100)).WithMessage("O valor do campo Juros anual percentual deve estar entre 0 e 100.")
+            GreaterThanOrEqualTo(CDbl(0)).WithMessage("O valor do campo  deve ser maior ou igual a 0.").
+            InclusiveBetween(CDbl(0), CDbl(100)).WithMessage("O valor do campo Juros anual percentual deve estar entre 0 e 100.")
         End Sub
     End Class
 End Namespace

@@ -128,7 +128,7 @@ Namespace UAUApi.Models.Proposta
         Public Property IndicePrecoPreObraRec As Byte?
         Public Property IndicePrecoPosObraRec As Byte?
         Public Property AplicacaoJurosRec As Byte?
-        Public Property JurosAnualPercentualRec As Byte?
+        Public Property JurosAnualPercentualRec As Double?
         Public Property TermoReserva As Byte?
     End Class
 
