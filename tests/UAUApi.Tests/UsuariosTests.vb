@@ -269,6 +269,16 @@ Public Class UsuariosTests
         Assert.Equal(2, CInt(pessoas("TotalPage")))
     End Sub
 
+    ''' <summary>A person linked to two users is listed once among the people searched, and counted once.</summary>
+    <Fact>
+    Public Sub PessoaDeDoisUsuariosListadaUmaVez()
+        api.Executar("INSERT INTO Pessoas (Cod_pes, Nome_pes) VALUES (64100, 'Pes6410 A'), (64101, 'Pes6410 B')")
+        api.Executar("INSERT INTO Usuarios (Login_usr, Nome_usr, Status_usr, CodPes_usr) VALUES ('U64100', 'Ana', 0, 64100), ('U64101', 'Ana 2', 0, 64100)")
+        Dim pessoas = JObject.Parse(api.Postar("Usuarios/ListarPessoas", "{""searchText"":""Pes6410"",""Page"":1,""pageSize"":2}"))
+        Assert.Equal({"64100", "64101"}, pessoas("Lista").Select(Function(p) CStr(p("Codigo"))))
+        Assert.Equal(1, CInt(pessoas("TotalPage")))
+    End Sub
+
     ''' <summary>
     ''' A user's companies and works a page at a time, of a state or of all: a stopped work (1) is left out, one of status 3 is
     ''' listed; page 0 gives every page's works of the state asked.

@@ -253,8 +253,7 @@ Namespace IntegracaoMobileAPI.Usuarios
 
 #Region "LISTAR PESSOAS"
         ''' <summary>
-        ''' Paged search of people by code or name. The Usuarios LEFT JOIN does not limit the result
-        ''' to people linked to a user.
+        ''' Paged search of people by code or name.
         ''' </summary>
         Public Function ListarPessoas(usuario As String, searchText As String, page As Integer, pageSize As Integer) As Commons.DTOs.ListaPessoasPaginadaDTO
             Dim sql As Object
@@ -271,7 +270,6 @@ Namespace IntegracaoMobileAPI.Usuarios
                             ROW_NUMBER() OVER(ORDER BY cod_pes, nome_pes ASC) AS RowN,
                             COUNT(*) OVER() AS Total
                             FROM Pessoas
-                            LEFT JOIN Usuarios ON Usuarios.CodPes_usr = Pessoas.cod_pes  
                             WHERE (cod_pes LIKE '%{Replace(searchText, "'", "''")}%' OR nome_pes LIKE '%{Replace(searchText, "'", "''")}%')
 
                         ) as A 
