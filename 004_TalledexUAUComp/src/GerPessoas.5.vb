@@ -238,8 +238,8 @@ Partial Public Class GerPessoas
             objPessoas.Joins("Prospect").Cod_pes.JoinColumn = "CodPes_ppt"
 
             ' With a name, the query matches name LIKE, type, and people who are prospects.
-            ' Without a name, it matches type AND (person is a prospect OR Num_ppt equals the
-            ' given number).
+            ' Without a name, it matches type AND (no prospect holds the person OR Num_ppt
+            ' equals the given number).
             If Nome_pes <> "" Then
                 objPessoas.Where.Nome_pes.Value = Nome_pes
                 objPessoas.Where.Nome_pes.Operator = DAL.WhereParameter.Operand.Like
@@ -252,8 +252,8 @@ Partial Public Class GerPessoas
                 objPessoas.Where.Tipo_pes.Value = Tipo_pes
                 objPessoas.Query.AddConjunction(DAL.WhereParameter.Conj.AND_)
                 objPessoas.Query.OpenParenthesis()
-                objProspect.Where.CodPes_ppt.Operator = DAL.WhereParameter.Operand.IsNot_NULL
-                objProspect.Where.CodPes_ppt.Value = DAL.WhereParameter.Operand.IsNot_NULL
+                objProspect.Where.CodPes_ppt.Operator = DAL.WhereParameter.Operand.IsNull
+                objProspect.Where.CodPes_ppt.Value = DAL.WhereParameter.Operand.IsNull
                 objPessoas.Query.AddWhereParemeter("Prospect", objProspect.Where.CodPes_ppt)
 
                 ' TearOff gives a separate WhereParameter, so the OR conjunction applies only to

@@ -512,4 +512,14 @@ Public Class ProspectTests
         Assert.Contains("A cidade [45819] do interesse não está cadastrada.", resposta.Content.ReadAsStringAsync().Result)
         Assert.Equal(0L, CLng(api.Executar("SELECT COUNT(*) FROM ProspectInteresseBairro WHERE NumPpt_pib = 45810")))
     End Sub
+
+    ''' <summary>The people offered for a prospect: those no prospect holds yet and the prospect's own, not another prospect's.</summary>
+    <Fact>
+    Public Sub PessoasPorProspectLivresOuDoProprio()
+        api.Executar("INSERT INTO Pessoas (Cod_pes, Nome_pes, Tipo_pes) VALUES (64200, 'Pes6420 A', 0), (64201, 'Pes6420 B', 0), (64202, 'Pes6420 C', 0)")
+        api.Executar("INSERT INTO Prospect (Num_ppt, Nome_ppt, Tipo_ppt, DataCad_ppt, UsrCad_ppt, CodPes_ppt) VALUES (64200, 'Pes6420 A', 0, '2024-05-02', 'ANA', 64200), (64202, 'Pes6420 C', 0, '2024-05-02', 'ANA', 64202)")
+        Dim pessoas = CType(JArray.Parse(api.Postar("Prospect/ConsultarPessoasPorProspect", "{""nome_pes"":"""",""tipo_pes"":0,""num_prosp"":64200}"))(0), JObject).Properties().First().Value.Skip(1)
+        Assert.Equal({"64200", "64201"}, pessoas.Select(Function(p) CStr(p("Cod_pes"))).Where(Function(c) c.StartsWith("6420")))
+    End Sub
+
 End Class
