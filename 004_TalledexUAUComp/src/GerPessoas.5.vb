@@ -231,6 +231,7 @@ Partial Public Class GerPessoas
             objPessoas.Query.AddResultColumn("Cod_pes")
             objPessoas.Query.AddResultColumn("Nome_pes")
             objPessoas.Query.AddResultColumn("Cpf_pes")
+            objPessoas.Query.Distinct = True
 
             Dim objProspect As New Repositorio.Prospect
 

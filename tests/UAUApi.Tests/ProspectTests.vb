@@ -522,4 +522,13 @@ Public Class ProspectTests
         Assert.Equal({"64200", "64201"}, pessoas.Select(Function(p) CStr(p("Cod_pes"))).Where(Function(c) c.StartsWith("6420")))
     End Sub
 
+    ''' <summary>A person searched by name whom two prospects hold is listed once.</summary>
+    <Fact>
+    Public Sub PessoaDeDoisProspectsListadaUmaVez()
+        api.Executar("INSERT INTO Pessoas (Cod_pes, Nome_pes, Tipo_pes) VALUES (64300, 'Pes6430 A', 0)")
+        api.Executar("INSERT INTO Prospect (Num_ppt, Nome_ppt, Tipo_ppt, DataCad_ppt, UsrCad_ppt, CodPes_ppt) VALUES (64300, 'Pes6430 A', 0, '2024-05-02', 'ANA', 64300), (64301, 'Pes6430 A', 0, '2024-05-03', 'ANA', 64300)")
+        Dim pessoas = CType(JArray.Parse(api.Postar("Prospect/ConsultarPessoasPorProspect", "{""nome_pes"":""Pes6430%"",""tipo_pes"":0,""num_prosp"":64300}"))(0), JObject).Properties().First().Value.Skip(1)
+        Assert.Equal({"64300"}, pessoas.Select(Function(p) CStr(p("Cod_pes"))))
+    End Sub
+
 End Class
