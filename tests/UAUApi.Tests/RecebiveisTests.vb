@@ -123,4 +123,18 @@ Public Class RecebiveisTests
         Assert.Equal("1: 31010 True True / 2: 31010 True True", String.Join(" / ", parcelas.Select(Function(p) $"{p("NumParcela")}:" &
             String.Concat(p("BoletoParcela").Select(Function(b) $" {b("SeuNumero")} {b("Bolecode")} {b("Agrupado")}")) & String.Concat(p("PixParcela").Select(Function(x) $" pix {x("Txid")}")))))
     End Sub
+
+    ''' <summary>A slip whose number passes the Integer range (SeuNum_Bol is a BIGINT) comes with its instalment under its own number.</summary>
+    <Fact>
+    Public Sub BoletoDeNumeroLongoVemComAParcela()
+        api.Executar("INSERT INTO Pessoas (Cod_pes, Nome_pes, Cpf_pes) VALUES (52310, 'Cliente 52310', '52310523101')")
+        api.Executar("INSERT INTO Vendas (Empresa_ven, Obra_Ven, Num_Ven, Cliente_Ven, Status_Ven) VALUES (32753, 'RC52', 1, 52310, 0)")
+        api.Executar("INSERT INTO VendaClientes (Empresa_cven, Obra_CVen, Num_CVen, Cliente_CVen, Tipo_cven) VALUES (32753, 'RC52', 1, 52310, 0)")
+        api.Executar("INSERT INTO ContasReceber (Empresa_prc, Obra_Prc, NumVend_prc, NumParc_Prc, Tipo_Prc, NumParcGer_Prc, Valor_Prc, Data_Prc) VALUES (32753, 'RC52', 1, 1, 'P', 1, 500, '2031-02-10')")
+        api.Executar("INSERT INTO Boleto (SeuNum_Bol, Banco_Bol, DataVenc_bol, ValDoc_Bol) VALUES (3000052310, 32753, '2031-02-10', 500)")
+        api.Executar("INSERT INTO RecebAuto (SeuNum_Rea, Banco_Rea, NumParcPrc_Rea, TipoPrc_Rea, NumParcGerPrc_Rea, Empresa_rea, ObraPrc_Rea, NumVendPrc_Rea, Status_Rea) VALUES (3000052310, 32753, 1, 'P', 1, 32753, 'RC52', 1, 0)")
+
+        Dim parcelas = JArray.Parse(api.Postar("Recebiveis/ParcelasECobrancasDoCliente", "{""Cpf"":""52310523101"",""ValorReajustado"":false}")).Single()("ParcelasVenda")
+        Assert.Equal("3000052310", CStr(parcelas.Single()("BoletoParcela").Single()("SeuNumero")))
+    End Sub
 End Class

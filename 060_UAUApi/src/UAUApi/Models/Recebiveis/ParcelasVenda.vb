@@ -21,7 +21,7 @@ Namespace UAUApi.Models.Recebiveis
 
     Public Class BoletosVenda
         Public Property CodBanco As Integer
-        Public Property SeuNumero As Integer
+        Public Property SeuNumero As Long
         Public Property DataVencimento As DateTime
         Public Property ValorBoleto As Double
         Public Property Bolecode As Boolean
