@@ -105,6 +105,12 @@ Public Class BoletoServicesTests
             Assert.StartsWith("%PDF", pdf)
             Assert.Contains("(Parcela/Plano)", pdf)
         Next
+        ' A slip numbered past the Integer range (SeuNum_Bol is a BIGINT) gives its booklet as well.
+        api.Executar("INSERT INTO Boleto (SeuNum_Bol, Banco_Bol, ClienteVen_Bol, Empresa_bol, DataGera_bol, DataEmis_Bol, DataVenc_bol, ValDoc_Bol, ValCobrado_bol, ValDesconto_bol, ValDeducao_Bol, ValMoraMulta_Bol, ValAcrescimo_Bol, CampoLivre_Bol, NossoNum_Bol, InstrucaoImp_Bol) " &
+                     "VALUES (3000052311, 104, 9, 4, '2024-01-05', '2024-01-05', '2024-02-10', 100.5, 0, 0, 0, 0, 0, '1234567890123456789012345', '14/052311', '')")
+        api.Executar("INSERT INTO RecebAuto (SeuNum_Rea, Banco_Rea, Empresa_rea, ObraPrc_Rea, NumVendPrc_Rea) VALUES (3000052311, 104, 4, 'OB6', 12)")
+        Dim longo = api.Postar("BoletoServices/GerarPDFCarne", "{""filtroChavesBoleto"": [{""banco"": 104, ""seuNumero"": 3000052311}], ""CarneTresBoletosPaginaNaVertical"": false, ""CarneDoisBoletosPaginaNaHorizontal"": false}")
+        Assert.StartsWith("JVBERi", CStr(JArray.Parse(longo)(0)("carne")))
     End Sub
 
     ''' <summary>

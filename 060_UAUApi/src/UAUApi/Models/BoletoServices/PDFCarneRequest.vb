@@ -28,7 +28,7 @@ Namespace UAUApi.Models.BoletoServices
         Public Property banco As Integer
 
         <Required>
-        Public Property seuNumero As Integer
+        Public Property seuNumero As Long
     End Class
 
     Public Class FiltroVendaRemessa
