@@ -111,8 +111,8 @@ Public Class CmdExecutaSetupUAU
                 If Utils.ExisteNovaVersaoArquivo(origemArquivo, destinoArquivo, nomeArquivo) Then 'o arquivo é maior ou igual
                     Try
                         versao = Utils.BuscarVersaoArquivo(origemArquivo, nomeArquivo)
-                        Dim archive As CmdCopiarArquivos = New CmdCopiarArquivos(String.Format("/COPIARQ /PO={0} /P={1} /F{2}", origemArquivo, destinoArquivo, nomeArquivo))
-                        archive.Executar()
+                        Dim archive As CmdCopiarArquivos = New CmdCopiarArquivos("COPIARQ")
+                        archive.CopiaForcadaArquivos(origemArquivo, nomeArquivo, destinoArquivo, False)
                     Catch ex As Exception
                         Utils.ValidarErrosLog(ex, "Não foi possível copiar o arquivo do SETUP")
                     End Try

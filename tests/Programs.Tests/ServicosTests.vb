@@ -80,6 +80,31 @@ Public Class ServicosTests
     End Sub
 
     <Fact>
+    Public Sub GerModulosSvc_ExecutaSetupUAU_copia_o_setup_novo_para_o_destino()
+        ' The service reads its folders from its own folder; the version check reads the setup under the "\" name.
+        Dim servico = Saida("063_part")
+        Dim nome = "setup-" & Guid.NewGuid().ToString("N")
+        Directory.CreateDirectory(Path.Combine(servico, nome & "o"))
+        Directory.CreateDirectory(Path.Combine(servico, nome & "d"))
+        File.WriteAllText(Path.Combine(servico, nome & "o", "setup.exe"), "setup")
+        File.WriteAllText(Path.Combine(servico, nome & "o\setup.exe"), "setup")
+        Try
+            Using New Servico("063_part", "GerModulosSvc.exe", 8734)
+                Dim canal As New DuplexChannelFactory(Of IExecutaSetupUAU)(New GerModulosCallBack(), New NetTcpBinding(SecurityMode.None),
+                                                                             New EndpointAddress("net.tcp://localhost:8734/GerModulosSvc/ExecutaSetupUAU"))
+                canal.CreateChannel().InstalarSetup("/SETUPSP /PO=" & nome & "o /P=" & nome & "d /Asetup.exe /NSetupUAU /V1.0")
+                canal.Abort()
+            End Using
+            ' The destination has no setup yet, so the one of the origin is copied there.
+            Assert.True(File.Exists(Path.Combine(servico, nome & "d", "setup.exe")))
+        Finally
+            Directory.Delete(Path.Combine(servico, nome & "o"), True)
+            Directory.Delete(Path.Combine(servico, nome & "d"), True)
+            File.Delete(Path.Combine(servico, nome & "o\setup.exe"))
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub UauWebSER_e_Configurador_procuram_as_APIs_a_atualizar_no_IIS()
         ' UauWeb_Ser's timer and the configurator's "update now" button run this job; the IIS stand-in has
         ' no sites, so nothing needs updating and the update service is not called.
