@@ -329,8 +329,8 @@ Public Class CmdRegistrarComp
 
     ''' <summary>
     ''' Runs regsvr32 with /s so no dialog blocks the wait. Codes 3 and 5 are announced through
-    ''' OnExecutarAcao. Every exception, including those for codes 3 and 5, is caught and kept only
-    ''' in strErro, so callers never see a failure from this method.
+    ''' OnExecutarAcao. Every exception, including those for codes 3 and 5, is caught into strErro,
+    ''' which is thrown at the end for RegistrarArquivos to collect.
     ''' </summary>
     Private Sub RegistrarArquivosRegsvr32(ByVal strcaminho As String, ByVal arquivo As ArquivoInfo, ByVal Desregistrar As Boolean)
 
@@ -373,5 +373,8 @@ Public Class CmdRegistrarComp
             strErro &= "Falha tentando registrar arquivo " & arquivo.Nome & ex.Message
 
         End Try
+        If strErro <> "" Then
+            Throw New Exception(strErro)
+        End If
     End Sub
 End Class

@@ -24,6 +24,8 @@ Public Class UAUSetupTests
         Dim pasta = PastaComArquivos()
         File.WriteAllText(Path.Combine(pasta, "dest", "leia.txt"), "antigo")
         File.WriteAllText(Path.Combine(pasta, "orig", "comp.ocx"), "ocx")
+        ' regsvr32 is given the copy under the "\" name.
+        File.WriteAllText(Path.Combine(pasta, "dest\comp.ocx"), "ocx")
         Dim saidaTexto = Rodar(pasta, setup, "/COPIARQ /ID=0 /PO=orig /P=dest /Ffalta.txt /Fleia.txt /Fcomp.ocx:vb6", caminho:=Saida("035_part"))
         ' A file missing in the origin is reported and the others are still copied; the file replaced is
         ' kept aside as a hidden backup, deleted at the end.
@@ -40,6 +42,16 @@ Public Class UAUSetupTests
     End Sub
 
     <Fact>
+    Public Sub COPIARQ_componente_que_o_regsvr32_nao_acha_e_um_erro()
+        ' regsvr32 looks for the copy under the "\" name, where it is not: the registration fails and is reported.
+        Dim pasta = PastaComArquivos()
+        File.WriteAllText(Path.Combine(pasta, "orig", "comp.ocx"), "ocx")
+        Dim saidaTexto = Rodar(pasta, setup, "/COPIARQ /ID=0 /PO=orig /P=dest /Fcomp.ocx:vb6", caminho:=Saida("035_part"), ateEscrever:="Falha tentando registrar arquivo comp.ocx")
+        Assert.Contains("ERRO: Erro na atualização dos módulos ou componentes", saidaTexto)
+        Assert.Contains("Falha tentando registrar arquivo comp.ocx", saidaTexto)
+    End Sub
+
+    <Fact>
     Public Sub COPIARQ_SVC_no_meio_da_linha_registra_pelo_GerModulosSvc()
         Using New Servico("063_part", "GerModulosSvc.exe", 8731)
             Dim pasta = PastaComArquivos()
@@ -51,8 +63,9 @@ Public Class UAUSetupTests
 
     <Fact>
     Public Sub REGCOMP_registra_o_componente_VB6_pelo_regsvr32()
-        ' ureg unregisters the component before any is registered; one regsvr32 cannot find is reported and skipped.
-        Dim saidaTexto = Rodar(PastaComArquivos(), setup, "/REGCOMP /P=orig /Ffalta.ocx:vb6 /Fcomp.ocx:vb6:ureg", caminho:=Saida("035_part"))
+        ' ureg unregisters the component before any is registered; one regsvr32 cannot find is reported and the
+        ' others are still registered (the error then waits in a message box, so the run is ended there).
+        Dim saidaTexto = Rodar(PastaComArquivos(), setup, "/REGCOMP /P=orig /Ffalta.ocx:vb6 /Fcomp.ocx:vb6:ureg", caminho:=Saida("035_part"), ateEscrever:="stand-in: registered orig\comp.ocx")
         Assert.Contains("regsvr32 stand-in: unregistered orig\comp.ocx", saidaTexto)
         Assert.Contains("Erro no registro componente falta.ocx , erro 3", saidaTexto)
         Assert.Contains("regsvr32 stand-in: registered orig\comp.ocx", saidaTexto)
