@@ -259,6 +259,26 @@ Public Class BoletoServicesTests
         Assert.Equal({"21040"}, pagina.Select(Function(b) CStr(b("SeuNum_Bol"))))
     End Sub
 
+    ''' <summary>
+    ''' A client's slips are the client's own, as asked: another client's slip with no nosso número is not among them, nor
+    ''' the client's overdue slip when the overdue ones are left out.
+    ''' </summary>
+    <Fact>
+    Public Sub BoletosDoClienteSaoSoOsSeus()
+        api.Executar("INSERT INTO Empresas (Codigo_emp, Desc_emp) SELECT 32752, 'Empresa 32752' WHERE NOT EXISTS (SELECT 1 FROM Empresas WHERE Codigo_emp = 32752)")
+        api.Executar("INSERT INTO Obras (Empresa_obr, Cod_obr, Descr_obr) VALUES (32752, 'H4590', 'Obra H4590')")
+        api.Executar("INSERT INTO Bancos (Numero_banco, Nome_banco) VALUES (32752, 'Banco 32752')")
+        api.Executar("INSERT INTO VendaClientes (Empresa_cven, Obra_CVen, Num_CVen, Cliente_CVen, Tipo_Cven) VALUES (32752, 'H4590', 45900, 45900, 0), (32752, 'H4590', 45901, 45901, 0)")
+        For Each boleto In {(45900, 45900, "2099-01-10", "N45900"), (45901, 45900, "2020-01-10", "N45901"), (45902, 45901, "2099-01-10", "")}
+            api.Executar("INSERT INTO Boleto (SeuNum_Bol, DataVenc_bol, NumArq_Bol, Banco_Bol, DataEmis_Bol, DataGera_Bol, ValDoc_Bol, LocalPgto_Bol, AgCodCed_Bol, NossoNum_Bol, Instrucao_Bol, Carteira_Bol, CampoLivre_Bol, LinhaDigitavel_Bol, OrigemBoleto_bol) " &
+                         $"VALUES ({boleto.Item1}, '{boleto.Item3}', 1, 32752, '2019-12-01', '2019-12-01', 100, 'Banco', '1/2', '{boleto.Item4}', '', '17', '', '', 0)")
+            api.Executar($"INSERT INTO RecebAuto (SeuNum_Rea, Banco_Rea, NumParcPrc_Rea, TipoPrc_Rea, NumParcGerPrc_Rea, Empresa_rea, ObraPrc_Rea, NumVendPrc_Rea) VALUES ({boleto.Item1}, 32752, {boleto.Item1}, 'P', 1, 32752, 'H4590', {boleto.Item2})")
+        Next
+
+        Dim boletos = JArray.Parse(api.Postar("BoletoServices/ConsultarBoletosDoCliente", "{""codPessoa"":45900,""naoMostraBoletoVencido"":true,""usuario"":"""",""tipo_usuario"":1}"))
+        Assert.Equal({"45900"}, boletos.Select(Function(b) CStr(b("seuNumero"))))
+    End Sub
+
     Private Shared Function Linhas(texto As String) As IEnumerable(Of JToken)
         Return CType(JArray.Parse(texto)(0), JObject).Properties().First().Value.Skip(1)
     End Function

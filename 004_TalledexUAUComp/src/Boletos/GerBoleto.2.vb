@@ -120,12 +120,13 @@ Partial Public Class GerBoleto
             ' The value is inlined, so it carries its own SQL quotes.
             objBoleto.Where.NossoNum_Bol.Value = "''"
             objBoleto.Where.NossoNum_Bol.UseParameter = False
+            objRecebAuto.Query.OpenParenthesis()
             objRecebAuto.Query.AddWhereParemeter(objBoleto.Where.NossoNum_Bol)
 
             ' Contas Automáticas
             objBoleto.Where.OrigemBoleto_bol.Operator = WhereParameter.Operand.Different
             ' This branch excludes OrigemBoleto_bol = 1, and the proposal branch requires it. A
-            ' slip of origin 1 can therefore only come through the proposal branch.
+            ' slip of origin 1 with a nosso número can therefore only come through the proposal branch.
             objBoleto.Where.OrigemBoleto_bol.Value = 1
             objBoleto.Where.OrigemBoleto_bol.UseParameter = False
             objRecebAuto.Query.AddWhereParemeter(objBoleto.Where.OrigemBoleto_bol)
@@ -134,6 +135,7 @@ Partial Public Class GerBoleto
             tearOffNossoNum.Conjuction = WhereParameter.Conj.Or
             tearOffNossoNum.Operator = WhereParameter.Operand.NullOrEmpty
             objRecebAuto.Query.AddWhereParemeter(tearOffNossoNum)
+            objRecebAuto.Query.CloseParenthesis()
 
             ' Join para deixar só os boletos não vencidos
             If naoMostraBoletoVencido = True Then
@@ -279,6 +281,7 @@ Partial Public Class GerBoleto
             objBoleto.Where.NossoNum_Bol.Operator = WhereParameter.Operand.Different
             objBoleto.Where.NossoNum_Bol.Value = "''"
             objBoleto.Where.NossoNum_Bol.UseParameter = False
+            objPropRecebAuto.Query.OpenParenthesis()
             objPropRecebAuto.Query.AddWhereParemeter(objBoleto.Where.NossoNum_Bol)
 
             ' Contas Automáticas
@@ -292,6 +295,7 @@ Partial Public Class GerBoleto
                 .Operator = WhereParameter.Operand.NullOrEmpty
             End With
             objPropRecebAuto.Query.AddWhereParemeter(tearOffNossoNum)
+            objPropRecebAuto.Query.CloseParenthesis()
 
             ' Join para deixar só os boletos não vencidos
             If naoMostraBoletoVencido = True Then
