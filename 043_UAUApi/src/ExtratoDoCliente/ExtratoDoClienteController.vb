@@ -586,7 +586,7 @@ Namespace ExtratoDoCliente
                 If tipos_parc.Count(Function(p As Char) p = "'") <> (arryTipos.Count * 2) Then Return False
 
                 For Each tipo As String In arryTipos
-                    If Not (tipo.Trim.Substring(0, 1) = "'" AndAlso tipo.Substring(tipo.Length - 1, 1) = "'") Then Return False
+                    If Not (tipo.Trim.Substring(0, 1) = "'" AndAlso tipo.Trim.Substring(tipo.Trim.Length - 1, 1) = "'") Then Return False
                     If tipo.Count(Function(p As Char) p = "'") <> 2 Then Return False
                 Next
 
