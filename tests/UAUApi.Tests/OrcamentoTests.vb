@@ -537,4 +537,25 @@ Public Class OrcamentoTests
         Assert.Contains("Ação inválida. O insumo consta na composição 'C31131' que já possui insumo como encargo.", texto)
         Assert.Equal(1, CInt(api.Executar("SELECT COUNT(*) FROM CInsOrca WHERE Empresa_cio = 31130")))
     End Sub
+
+    ''' <summary>
+    ''' A service put in a budget where it is already used as an auxiliary composition (TIns_cio 1) takes that use's team
+    ''' productivity, ahead of the composition's own.
+    ''' </summary>
+    <Fact>
+    Public Sub ServicoJaAuxiliarNoOrcamentoLevaAProdutividadeDaEquipeDeLa()
+        api.Permitir("OBORCOBR")
+        For Each comando In {
+            "INSERT INTO Empresas (Codigo_emp, Desc_emp) SELECT 32756, 'Empresa 32756' WHERE NOT EXISTS (SELECT 1 FROM Empresas WHERE Codigo_emp = 32756)",
+            "INSERT INTO Obras (Empresa_obr, Cod_obr, Descr_obr, Status_obr) VALUES (32756, 'O5500', 'Torre', 0)",
+            "INSERT INTO Orcamento (Empresa_orc, Obra_orc, Cod_orc, Desc_orc) VALUES (32756, 'O5500', 55000, 'Torre')",
+            "INSERT INTO Composicoes (Cod_comp, Descr_comp, Unid_comp, Prod_comp, Custo_comp, CivilPes_comp, AtInat_comp) VALUES ('C55000', 'Alvenaria', 'm2', 2, 'D', 0, 0)",
+            "INSERT INTO CInsOrca (Empresa_cio, Obra_cio, NumOrca_cio, Comp_cio, Ins_cio, Coef_cio, Preco_cio, TIns_cio, Tipo_cio, Encargo_cio, CivilPes_cio, ProdEq_Cio) VALUES (32756, 'O5500', 55000, 'C55001', 'C55000', 1, 0, 1, 0, 0, 0, 7)"}
+            api.Executar(comando)
+        Next
+
+        api.Postar("Orcamento/InserirServicoOrcamento", JsonConvert.SerializeObject(New With {.ServicosOrcamento = {New With {
+            .empresa = 32756, .obra = "O5500", .numOrcamento = 55000, .item = "01", .servico = "C55000", .quantidade = 10, .usuario = "API"}}}))
+        Assert.Equal(7, CInt(api.Executar("SELECT Prodeq_pla FROM Planilha WHERE Empresa_pla = 32756 AND Serv_pla = 'C55000'")))
+    End Sub
 End Class

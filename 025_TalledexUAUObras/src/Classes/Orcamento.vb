@@ -1215,7 +1215,7 @@ Public Class Orcamento
             End If
 
             If listaCinsOrca.Count > 0 Then
-                infoCinsOrca = listaCinsOrca.Find(Function(x) x.Ins_cio.ToUpper.Equals(Servico.ToUpper) And x.TIns_cio.Equals(1) And x.CivilPes_cio.Equals(TipoComposicao))
+                infoCinsOrca = listaCinsOrca.Find(Function(x) x.Ins_cio.ToUpper.Equals(Servico.ToUpper) And x.TIns_cio = 1 And x.CivilPes_cio.Equals(TipoComposicao))
 
                 If Not IsNothing(infoCinsOrca) AndAlso infoCinsOrca.ProdEq_Cio > 0 Then
                     Return infoCinsOrca.ProdEq_Cio
