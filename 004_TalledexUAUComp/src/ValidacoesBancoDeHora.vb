@@ -965,7 +965,7 @@ Imports System.Text
                             End If
 
                             'Validação-04: Verificar se não ultrapassou a quantidade de horas do limite ou de saldo
-                            If dadosLancamentoBancoHoras.Tipo.Equals(0) Then
+                            If dadosLancamentoBancoHoras.Tipo = 0 Then
                                 ' Only entries of Tipo 0 are checked against the limit.
                                 resultadoValidacao = ValidarLancamentoLimiteSaldoBancoDeHoras(dadosLancamentoBancoHoras.Empresa, dadosLancamentoBancoHoras.Obra, dadosLancamentoBancoHoras.MesFolha, dadosLancamentoBancoHoras.NumCapRH, dadosLancamentoBancoHoras.QuantidadeHoras)
                                 If Not resultadoValidacao.Sucesso Then

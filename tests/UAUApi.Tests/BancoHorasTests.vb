@@ -74,4 +74,32 @@ Public Class BancoHorasTests
         Assert.Equal(Net.HttpStatusCode.BadRequest, resposta.StatusCode)
         Assert.Equal("Mês folha : 05/2024" & vbCrLf & "- O funcionário '0' cujo a matrícula '31299' deve estar relacionado ao banco de horas.", resposta.Content.ReadAsStringAsync().Result)
     End Sub
+
+    ''' <summary>
+    ''' A credit of an employee whose hour bank limits the balance (LimiteHora_bch 2) to 2 hours is refused for passing the
+    ''' bank's limit when it is 02:30, and nothing is stored.
+    ''' </summary>
+    <Fact>
+    Public Sub CreditoAcimaDoLimiteDoBancoRecusado()
+        api.Permitir("FLMOVBANCOHORA")
+        For Each comando In {
+            "INSERT INTO Empresas (Codigo_emp, Desc_emp) SELECT 32756, 'Empresa 32756' WHERE NOT EXISTS (SELECT 1 FROM Empresas WHERE Codigo_emp = 32756)",
+            "INSERT INTO Obras (Empresa_obr, Cod_obr, Descr_obr, Status_obr) VALUES (32756, 'BH550', 'Torre', 0)",
+            "INSERT INTO Pessoas (Cod_pes, Nome_pes, Tipo_pes) VALUES (55000, 'ANA DO LIMITE', 0)",
+            "INSERT INTO EmpRH (Empresa_erh, DataUltMes_erh) VALUES (32756, '2024-04-01')",
+            "INSERT INTO CapacitacaoRH (Num_CapRH, CodPes_CapRH, Empresa_CapRH, Obra_CapRH, MatFunc_CapRH, CodPesSind_CapRh, CodSitF_CapRH, DtAdimissao_CapRH, Funcionario_CapRH, BancoHora_CapRh, HoraTrabSem_CapRh) " &
+                "VALUES (55001, 55000, 32756, 'BH550', '5500', 55002, '0', '2024-01-02', 1, 1, 44)",
+            "INSERT INTO BancoHoras (Descricao_bch, InicioVigencia_bch, LimiteHora_bch, QtdeLimiteSaldo_bch) VALUES ('BH55000', '2024-01-01', 2, 2)",
+            "INSERT INTO BancoHoraSindicato (CodBch_bhs, CodSind_bhs, CodEmp_bhs, DataInicio_bhs) SELECT Codigo_bch, 55002, 32756, '2024-01-01' FROM BancoHoras WHERE Descricao_bch = 'BH55000'"}
+            api.Executar(comando)
+        Next
+
+        Dim resposta = api.Cliente.PostAsync("api/v1/BancoHoras/LancarBancoHorasFuncionario", New StringContent(
+            "{""ListaBancoHoras"":[{""Empresa"":32756,""Obra"":""BH550"",""Tipo"":0,""Matricula"":5500,""MesFolha"":""01/05/2024""," &
+            """HorasMinutosLanc"":""02:30"",""DataLancamento"":""2024-05-20T08:00:00""}]}", Text.Encoding.UTF8, "application/json")).Result
+
+        Assert.Equal(HttpStatusCode.BadRequest, resposta.StatusCode)
+        Assert.Contains("A quantidade de horas lançadas ultrapassou o limite de horas cadastrado para o banco de horas.", resposta.Content.ReadAsStringAsync().Result)
+        Assert.Equal(0, CInt(api.Executar("SELECT COUNT(*) FROM CapRHBancoHoras WHERE NumCapRh_CapRhBH = 55001")))
+    End Sub
 End Class
