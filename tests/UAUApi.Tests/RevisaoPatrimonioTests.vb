@@ -97,4 +97,18 @@ Public Class RevisaoPatrimonioTests
 
         Assert.Equal(1, CInt(api.Executar("SELECT COUNT(*) FROM RevisaoPatrimonio WHERE NumPat_RevPat = 65140 AND CodRevGer_RevPat = 65140")))
     End Sub
+
+    ''' <summary>ConsultarItensRevisao asked by item (type 1) gives the asset's revision items narrowed to that item's input.</summary>
+    <Fact>
+    Public Sub ItensDaRevisaoPorItem()
+        api.Executar("INSERT INTO InsumosGeral (Cod_ins, Descr_ins) VALUES ('62001', 'Filtro'), ('62002', 'Oleo')")
+        api.Executar("INSERT INTO Unidade (Cod_Un, Descricao_Un) VALUES ('U6200', 'Peca')")
+        api.Executar("INSERT INTO SubGrupoPatrimonio (Codigo_SubGrPat, Descricao_SubGrPat) VALUES (62000, 'Motores')")
+        api.Executar("INSERT INTO ItensRevisaoPatrimonio (NumPat_ItensRevPat, CodRevGer_ItensRevPat, NumSeq_ItensRevPat, CodIns_ItensRevPat, Quantidade_ItensRevPat, CodUn_ItensRevPat, CodSubGrPat_ItensRevPat) " &
+                     "VALUES (62000, 62000, 1, '62001', 1, 'U6200', 62000), (62000, 62000, 2, '62002', 1, 'U6200', 62000)")
+
+        Dim linhas = JArray.Parse(api.Postar("RevisaoPatrimonio/ConsultarItensRevisao",
+            "{""tipo_consulta"":1,""numero_patrimonio"":62000,""codigo_revisao"":62000,""codigo_item"":62002}"))(0).First.First.Skip(1)
+        Assert.Equal({"62002"}, linhas.Select(Function(l) CStr(l("CodIns_ItensRevPat"))))
+    End Sub
 End Class

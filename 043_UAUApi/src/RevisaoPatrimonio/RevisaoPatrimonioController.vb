@@ -106,11 +106,11 @@ Public Class RevisaoPatrimonioController
 
         Try
 
-            item = rev.ConsultarItensRevisaoPatrimonio(0, request.numero_patrimonio, request.codigo_revisao, 0)
+            item = rev.ConsultarItensRevisaoPatrimonio(request.tipo_consulta, request.numero_patrimonio, request.codigo_revisao, request.codigo_item)
 
 
             If (item.RowCount = 0) Then
-                itemGeral = revGeral.ConsultarItensRevisaoGeral(0, request.codigo_revisao, 0)
+                itemGeral = revGeral.ConsultarItensRevisaoGeral(request.tipo_consulta, request.codigo_revisao, request.codigo_item)
                 request.existe_revisao = False
                 Return Utilitarios.RetornaDataSetJson(itemGeral.GetDataSet())
             Else
