@@ -369,4 +369,18 @@ Public Class AnexoTests
             Assert.Equal("planta 30600", Encoding.UTF8.GetString(Convert.FromBase64String(JToken.Parse(api.Postar("Anexo/" & rota, "{""nome_arquivo"":""r30600.txt"",""origem"":1}")).Value(Of String)())))
         Next
     End Sub
+
+    ''' <summary>An image sent for AWS S3 (origem 2) goes to that storage: with no S3 attachment settings it is refused naming them, and nothing is written in the local folder nor linked.</summary>
+    <Fact>
+    Public Sub ImagemBase64ParaAwsS3NaoGravadaNaPastaLocal()
+        Dim pasta = api.PastaDeAnexos()
+        api.Executar(VinculoPessoas)
+        api.Executar("INSERT INTO Pessoas (Cod_pes, Nome_pes) VALUES (62010, 'Ines')")
+        Dim resposta = api.Cliente.PostAsync("api/v1/Anexo/AnexarBase64Imagem", New StringContent("{""arquivo"":""" & Convert.ToBase64String(Encoding.UTF8.GetBytes("imagem")) &
+            """,""nome"":""rosto62010"",""identificador"":""PESSOAS 62010"",""usuario"":""U62010"",""extensaoImagem"":""png"",""origem"":2}", Encoding.UTF8, "application/json")).Result
+
+        Assert.Contains("AWS S3", resposta.Content.ReadAsStringAsync().Result)
+        Assert.False(File.Exists(Path.Combine(pasta, "rosto62010.png")))
+        Assert.Equal(0, CInt(api.Executar("SELECT COUNT(*) FROM ArquivoVinculado WHERE Identificador_arq = 'PESSOAS 62010'")))
+    End Sub
 End Class

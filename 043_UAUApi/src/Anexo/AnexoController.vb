@@ -385,7 +385,7 @@ Namespace Anexo
 
                 Dim textoMensagemException As New StringBuilder
                 Try
-                    arquivosService.GravarArquivo(arquivo, 99)
+                    arquivosService.GravarArquivo(arquivo, CByte(arquivo.Origem))
                 Catch e As InvalidOperationException
                     textoMensagemException.AppendLine(e.Message)
                 Catch ex2 As Exception
