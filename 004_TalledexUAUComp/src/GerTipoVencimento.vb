@@ -482,11 +482,6 @@ Public Class GerTipoVencimento
             iCodEmp = 0
         End If
 
-        ' With no holidays loaded, every day not excluded as a weekend is a business day.
-        If GetRsFeriados(iCodEmp).RecordCount = 0 Then
-            Return True
-        End If
-
         Select Case bTipo
             Case 0 'Feriados Gerais
                 sFilter = ""

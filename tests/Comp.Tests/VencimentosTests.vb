@@ -26,4 +26,22 @@ Public Class VencimentosTests
             Assert.Equal(#12/26/2024#, vencimentos.RetornaDataUtil(#12/25/2024#, 1, 61))
         End Using
     End Sub
+
+    ''' <summary>
+    ''' A site's municipal holiday is no business day also when the same instance (the installment calculation keeps one
+    ''' for the whole process) was asked just before about another site of the company, which has no holiday.
+    ''' </summary>
+    <Fact>
+    Public Sub FeriadoDaObraValeDepoisDeOutraObraDaEmpresa()
+        _banco.Executar("INSERT INTO Cidades (Num_cid, CodNacao_cid, DescUF_cid) VALUES (65001, 'H5', 'H5'), (65002, 'H5', 'H5')")
+        _banco.Executar("INSERT INTO Empresas (Codigo_emp, NumCid_emp) VALUES (32763, 65001)")
+        _banco.Executar("INSERT INTO Obras (Empresa_obr, Cod_obr, NumCid_obr) VALUES (32763, 'H5X', 65001), (32763, 'H5Y', 65002)")
+        ' 04/06/2031, a Wednesday, is a holiday of site H5Y's city only.
+        _banco.Executar("INSERT INTO FeriadoMunicipal (NumCid_FerMun, DataFeriado_FerMun, Fixo_FerMun) VALUES (65002, '2031-06-04', 0)")
+
+        Using vencimentos As New Talledex.UAU.Comp.GerTipoVencimento
+            Assert.Equal(#6/4/2031#, vencimentos.RetornaDataUtil(#6/4/2031#, 2, 32763, "H5X"))
+            Assert.Equal(#6/5/2031#, vencimentos.RetornaDataUtil(#6/4/2031#, 2, 32763, "H5Y"))
+        End Using
+    End Sub
 End Class
