@@ -103,7 +103,6 @@ Public Class PessoasTests
     <Fact>
     Public Sub ContaBancariaEGravadaFeitaPadraoConsultadaEAAntigaExcluida()
         api.Permitir("GEBCOPES")
-        api.Permitir("GECCOR")
         api.Executar("INSERT INTO Pessoas (Cod_pes, Nome_pes, Tipo_pes) VALUES (10040, 'Joel Prates', 0)")
         ' A bank's number has at most four digits, so it can't be in this class's range of keys.
         api.Executar("INSERT INTO Bancos (Numero_banco, Nome_banco) SELECT 9910, 'Banco 9910' WHERE NOT EXISTS (SELECT 1 FROM Bancos WHERE Numero_banco = 9910)")
@@ -321,7 +320,6 @@ Public Class PessoasTests
     <Fact>
     Public Sub ContaBancariaRecusadaPorDadosOuCobrancaCompartilhada()
         api.Permitir("GEBCOPES")
-        api.Permitir("GECCOR")
         api.Executar("INSERT INTO Pessoas (Cod_pes, Nome_pes, Tipo_pes) VALUES (31600, 'Lia Prado', 0)")
         api.Executar("INSERT INTO Bancos (Numero_banco, Nome_banco) SELECT 9931, 'Banco 9931' WHERE NOT EXISTS (SELECT 1 FROM Bancos WHERE Numero_banco = 9931)")
         api.Executar("INSERT INTO PesBanco (Pes_pcb, Banco_pcb, Agencia_pcb, Conta_pcb, Padrao_pcb, NomeAg_pcb, TipoConta_pcb, DebitoAutomatico_pcb) VALUES (31600, 9931, '0001', '3160-0', 1, 'Centro', 0, 0)")
@@ -513,5 +511,21 @@ Public Class PessoasTests
 
         Assert.True(JObject.Parse(texto).Value(Of Boolean)("Sucesso"), texto)
         Assert.Equal(1, CInt(api.Executar("SELECT CAST(UniaoEstavel_pf AS INT) FROM PesFis INNER JOIN Pessoas ON Cod_pes = Cod_pf WHERE Nome_pes = 'Ana 55200'")))
+    End Sub
+
+    ''' <summary>
+    ''' A person's bank account is deleted by a user with the delete right in GEBCOPES, the program the route's siblings on
+    ''' the same accounts check, and none in GECCOR.
+    ''' </summary>
+    <Fact>
+    Public Sub ContaBancariaExcluidaComDireitoDeExclusaoEmGEBCOPES()
+        api.Permitir("GEBCOPES")
+        api.Executar("DELETE FROM UsrProg WHERE User_up = '' AND Prog_up = 'GECCOR'")
+        api.Executar("INSERT INTO Pessoas (Cod_pes, Nome_pes, Tipo_pes) VALUES (72000, 'Rui Paz', 0)")
+        api.Executar("INSERT INTO Bancos (Numero_banco, Nome_banco) SELECT 9972, 'Banco 9972' WHERE NOT EXISTS (SELECT 1 FROM Bancos WHERE Numero_banco = 9972)")
+        api.Executar("INSERT INTO PesBanco (Pes_pcb, Banco_pcb, Agencia_pcb, Conta_pcb, Padrao_pcb, NomeAg_pcb, TipoConta_pcb, DebitoAutomatico_pcb) VALUES (72000, 9972, '0001', '7200-0', 0, 'Centro', 0, 0)")
+
+        Assert.Contains("Deletado com sucesso!", api.Postar("Pessoas/ExcluirBancoEContaPorChave", "{""codigoPessoa"":72000,""banco"":9972,""agencia"":""0001"",""conta"":""7200-0""}"))
+        Assert.Equal(0, CInt(api.Executar("SELECT COUNT(*) FROM PesBanco WHERE Pes_pcb = 72000")))
     End Sub
 End Class

@@ -237,8 +237,8 @@ Namespace Pessoas
 
                 usuario = AutenticadorHandler.UsuarioAutenticado()
 
-                If Not gerPermissao.PossuiPermissao(usuario, "GECCOR", Comp.EnumPermissaoUAU.Exclusao) Then
-                    Return ResponseHandler.NaoAutorizado("O usuário logado não possui permissão para exclusão no programa GECCOR ", "")
+                If Not gerPermissao.PossuiPermissao(usuario, "GEBCOPES", Comp.EnumPermissaoUAU.Exclusao) Then
+                    Return ResponseHandler.NaoAutorizado("O usuário logado não possui permissão para exclusão no programa GEBCOPES ", "")
                 Else
                     If IsNothing(request) Then
                         Return ResponseHandler.BadRequest("Dados incompletos para realizar a consulta.", "")
