@@ -26,7 +26,7 @@ Public Class ProcessoPagamentoTests
     ''' <summary>An installment approved for emission is recorded with who approved it, and the installment is marked approved.</summary>
     <Fact>
     Public Sub ParcelaAprovadaRegistraQuemAprovou()
-        api.Permitir("FICHEQUEEMISSAO")
+        PermitirAprovar("ANA")
         api.Executar("INSERT INTO Empresas (Codigo_emp, Desc_emp) VALUES (3003, 'Tres mil e tres')")
         api.Executar("INSERT INTO Obras (Empresa_obr, Cod_obr, Descr_obr, Status_obr) VALUES (3003, '3003', 'Torre', 0)")
         api.Executar("INSERT INTO Dados_Proc (Empresa_proc, Obra_Proc, Num_Proc, TipoDoc_Proc, Contrato_Proc) VALUES (3003, '3003', 1, 1, 0)")
@@ -77,7 +77,7 @@ Public Class ProcessoPagamentoTests
     ''' </summary>
     <Fact>
     Public Sub AprovacaoRecusadaPorValorParcelaInexistenteOuPaga()
-        api.Permitir("FICHEQUEEMISSAO")
+        PermitirAprovar("ANA")
         api.Executar("INSERT INTO Parc_Proc (Empresa_proc, Obra_Proc, Num_Proc, NumParc_Proc, StatusParc_proc, ValorParc_Proc, ConfEmissao_Proc) VALUES (31200, 'P3120', 1, 1, 0, 100, 0), (31200, 'P3120', 1, 2, 2, 100, 0)")
         Dim aprovar = Function(parcela As Integer, aprovacao As Integer) api.Cliente.PostAsync("api/v1/ProcessoPagamento/AprovarProcesso", New StringContent(
             $"{{""cod_empresa"":31200,""cod_obra"":""P3120"",""numero_processo"":""1"",""numero_parcela"":""{parcela}"",""tipo_processo"":0,""aprovaro_processo"":{aprovacao},""login_usuario"":""ANA""}}",
@@ -146,7 +146,7 @@ Public Class ProcessoPagamentoTests
     ''' <summary>An approval taken back (aprovaro_processo 0) by the one who gave it removes that approval, and the installment is not approved.</summary>
     <Fact>
     Public Sub AprovacaoDesfeitaRemoveAAprovacaoDoUsuario()
-        api.Permitir("FICHEQUEEMISSAO")
+        PermitirAprovar("ANA")
         api.Executar("INSERT INTO Empresas (Codigo_emp, Desc_emp) VALUES (32757, 'Empresa 32757')")
         api.Executar("INSERT INTO Obras (Empresa_obr, Cod_obr, Descr_obr, Status_obr) VALUES (32757, 'H3B', 'Torre', 0)")
         api.Executar("INSERT INTO Dados_Proc (Empresa_proc, Obra_Proc, Num_Proc, TipoDoc_Proc, Contrato_Proc) VALUES (32757, 'H3B', 1, 1, 0)")
@@ -157,5 +157,29 @@ Public Class ProcessoPagamentoTests
         aprovar(0)
 
         Assert.Equal("0 0", api.Executar("SELECT CAST((SELECT COUNT(*) FROM AprovEmissao WHERE Empresa_apv = 32757) AS VARCHAR) + ' ' + CAST(ConfEmissao_Proc AS VARCHAR) FROM Parc_Proc WHERE Empresa_proc = 32757"))
+    End Sub
+
+    ''' <summary>
+    ''' An approval is checked for the user it is recorded for: one asked for U72010, who has no right in FICHEQUEEMISSAO, is
+    ''' refused with the permission message and nothing is recorded, though the API's login has every right there.
+    ''' </summary>
+    <Fact>
+    Public Sub AprovacaoRecusadaAoUsuarioSemDireitoDeAprovar()
+        api.Permitir("FICHEQUEEMISSAO")
+        api.Executar("INSERT INTO Usuarios (Login_usr, Nome_usr) VALUES ('U72010', 'Sem direito')")
+        api.Executar("INSERT INTO Parc_Proc (Empresa_proc, Obra_Proc, Num_Proc, NumParc_Proc, StatusParc_proc, ValorParc_Proc, ConfEmissao_Proc) VALUES (32766, 'P7201', 1, 1, 0, 100, 0)")
+        Dim resposta = api.Cliente.PostAsync("api/v1/ProcessoPagamento/AprovarProcesso", New StringContent(
+            "{""cod_empresa"":32766,""cod_obra"":""P7201"",""numero_processo"":""1"",""numero_parcela"":""1"",""tipo_processo"":0,""aprovaro_processo"":1,""login_usuario"":""U72010""}",
+            Text.Encoding.UTF8, "application/json")).Result
+
+        Assert.Equal(Net.HttpStatusCode.BadRequest, resposta.StatusCode)
+        Assert.Contains("Usuário(a): U72010.", resposta.Content.ReadAsStringAsync().Result)
+        Assert.Equal(0, CInt(api.Executar("SELECT COUNT(*) FROM AprovEmissao WHERE Empresa_apv = 32766")))
+    End Sub
+
+    ''' <summary>Gives a user every right in FICHEQUEEMISSAO, the program an approval is checked in for the user it names.</summary>
+    Private Sub PermitirAprovar(login As String)
+        api.Executar($"INSERT INTO Usuarios (Login_usr, Nome_usr) SELECT '{login}', '{login}' WHERE NOT EXISTS (SELECT 1 FROM Usuarios WHERE Login_usr = '{login}')")
+        api.Executar($"INSERT INTO UsrProg (User_up, Prog_up, Atrib_up) SELECT '{login}', 'FICHEQUEEMISSAO', 126 WHERE NOT EXISTS (SELECT 1 FROM UsrProg WHERE User_up = '{login}' AND Prog_up = 'FICHEQUEEMISSAO')")
     End Sub
 End Class

@@ -249,7 +249,7 @@ Namespace ProcessoPagamento
             Try
                 GerProcessoPagamento = New GerProcessoPagamento()
                 resultadoExecucao = New Talledex.UAU.Comp.ResultadoExecucao()
-                resultadoExecucao = GerProcessoPagamento.ValidarAprovacaoProcesso(request.cod_empresa, request.cod_obra, request.numero_processo, request.numero_parcela, CInt(request.tipo_processo), AutenticadorHandler.UsuarioAutenticado, request.aprovaro_processo)
+                resultadoExecucao = GerProcessoPagamento.ValidarAprovacaoProcesso(request.cod_empresa, request.cod_obra, request.numero_processo, request.numero_parcela, CInt(request.tipo_processo), request.login_usuario, request.aprovaro_processo)
 
                 If resultadoExecucao.Sucesso = True Then
                     resultadoExecucao = GerProcessoPagamento.AprovarProcesso(request.cod_empresa, request.cod_obra, request.numero_processo, request.numero_parcela, CInt(request.tipo_processo), request.aprovaro_processo, request.login_usuario, False)
