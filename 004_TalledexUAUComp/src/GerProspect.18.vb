@@ -500,10 +500,10 @@ Partial Public Class GerProspect
                 End If
             Next
 
-            ' Duplicates only block when the general setting WPermiteEmailDuplicado is exactly
-            ' "Nao"; with any other value, or "-1" when the setting is absent, Sucesso stays
-            ' True and Mensagem is not filled even though duplicates were found.
-            If objGerConfiguracoesUAU.ConsultarConfigGerais("ConfGeral", "WPermiteEmailDuplicado", "-1") = "Nao" And strMensagemDuplicado <> "" Then
+            ' Duplicates only block when the general setting WPermiteEmailDuplicado is "Nao",
+            ' in any case; with any other value, or "-1" when the setting is absent, Sucesso
+            ' stays True and Mensagem is not filled even though duplicates were found.
+            If objGerConfiguracoesUAU.ConsultarConfigGerais("ConfGeral", "WPermiteEmailDuplicado", "-1").ToUpper = "NAO" And strMensagemDuplicado <> "" Then
                 resultadoExecucao.Mensagem = "O sistema está configurado para não permitir e-mail duplicado. " & strMensagemDuplicado
                 resultadoExecucao.Sucesso = False
                 Return resultadoExecucao

@@ -531,4 +531,20 @@ Public Class ProspectTests
         Assert.Equal({"64300"}, pessoas.Select(Function(p) CStr(p("Cod_pes"))))
     End Sub
 
+    ''' <summary>
+    ''' With e-mails set not to be repeated (WPermiteEmailDuplicado "NAO", as the people's check reads it whatever its case), a
+    ''' prospect's e-mail another prospect holds is refused naming that prospect.
+    ''' </summary>
+    <Fact>
+    Public Sub EmailDeOutroProspectRecusadoComAConfiguracaoEmMaiusculas()
+        api.Executar("INSERT INTO Prospect (Num_ppt, Nome_ppt, Tipo_ppt, DataCad_ppt, UsrCad_ppt, Email_ppt) VALUES (55040, 'Eva Lima', 0, '2024-05-02', 'ANA', 'eva55040@exemplo.com')")
+        api.Executar("INSERT INTO ConfigGerais (Item_cfg, Configuracao_cfg, Valor_cfg) VALUES ('ConfGeral', 'WPermiteEmailDuplicado', 'NAO')")
+        Try
+            Dim texto = api.Postar("Prospect/ValidarEmailDuplicadoProspect", "{""num_ppt"":55041,""email_ppt"":""eva55040@exemplo.com""}")
+            Assert.False(JObject.Parse(texto).Value(Of Boolean)("Sucesso"), texto)
+            Assert.Contains("55040 - Eva Lima", texto)
+        Finally
+            api.Executar("DELETE FROM ConfigGerais WHERE Item_cfg = 'ConfGeral' AND Configuracao_cfg = 'WPermiteEmailDuplicado'")
+        End Try
+    End Sub
 End Class
