@@ -195,7 +195,7 @@ Partial Public Class GerPropostaVenda
             End If
 
             'Validando permissão autorização para empresa e obra
-            If InStr(GerObras.ObterEmpresaObraConcatenadasDoUsuario(usuarioLogado) & ",", CStr(objPropVenda.Empresa_pven & "|" & objPropVenda.Obra_pven & ","), CompareMethod.Text) = 0 Then
+            If InStr(", " & GerObras.ObterEmpresaObraConcatenadasDoUsuario(usuarioLogado) & ",", CStr(", " & objPropVenda.Empresa_pven & "|" & objPropVenda.Obra_pven & ","), CompareMethod.Text) = 0 Then
                 retorno = "O usuário " & usuarioLogado & ", não possui permissão para a empresa e obra da proposta " & objPropVenda.NumProp_pven & "!"
                 Return retorno
             End If

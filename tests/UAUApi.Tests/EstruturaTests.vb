@@ -106,7 +106,7 @@ Public Class EstruturaTests
     <Fact>
     Public Sub EstruturasDeDoisContratosComAMesmaSequenciaNaoSeMisturam()
         For Each comando In {
-            "INSERT INTO Empresas (Codigo_emp, Desc_emp) VALUES (32753, 'Empresa 32753')",
+            "INSERT INTO Empresas (Codigo_emp, Desc_emp) SELECT 32753, 'Empresa 32753' WHERE NOT EXISTS (SELECT 1 FROM Empresas WHERE Codigo_emp = 32753)",
             "INSERT INTO Obras (Empresa_obr, Cod_obr, Descr_obr) VALUES (32753, 'C5000', 'Obra 50000')",
             "INSERT INTO Contratos (Empresa_cont, Cod_cont, Obra_cont, Objeto_cont) VALUES (32753, 50001, 'C5000', 'Reforma'), (32753, 50002, 'C5000', 'Pintura')",
             "INSERT INTO ItensContrato (Empresa_itens, Contrato_itens, Item_itens, Descr_itens) VALUES (32753, 50001, 1, 'Alvenaria'), (32753, 50002, 1, 'Massa')",
