@@ -312,6 +312,28 @@ Public Class PessoasTests
     End Sub
 
     ''' <summary>
+    ''' With CPF/CNPJ repeats refused (WNaoDuplicarCpfCnpj 'Sim'), a file holding a company whose CNPJ (55005050051149) has a
+    ''' person's CPF (50050500511) among its digits is not taken as naming one document twice: both are imported.
+    ''' </summary>
+    <Fact>
+    Public Sub ImportacaoNaoTomaCpfContidoEmCnpjComoRepetido()
+        api.Permitir("OBIMPORTADADOS")
+        api.Permitir("GECLI")
+        Dim pessoa = Function(nome As String, fisJur As Integer, documento As String) $"<Pessoa><Descricao>{nome}</Descricao><FisJur>{fisJur}</FisJur><CpfCnpj>{documento}</CpfCnpj>" &
+            "<Endereco>Rua 50050</Endereco><Numero>10</Numero><Setor>Centro</Setor><Uf>GO</Uf><Cidade>Goiania</Cidade><HabilitaRiscoSacado>0</HabilitaRiscoSacado>" &
+            "<Codigo>0</Codigo><Telefones/><PessoaJuridica/><PessoaFisica><Valor>0</Valor></PessoaFisica></Pessoa>"
+        api.Executar("INSERT INTO ConfigGerais (Item_cfg, Configuracao_cfg, Valor_cfg) VALUES ('ConfGeral', 'WNaoDuplicarCpfCnpj', 'Sim')")
+        Try
+            Dim resposta = api.Cliente.PostAsync("api/v1/Pessoas/ImportarDadosPessoasParaUau", New StringContent(JsonConvert.SerializeObject(New With {.xml = "<PessoaXSD>" &
+                pessoa("Empresa 50050", 1, "<Cnpj>55005050051149</Cnpj>") & pessoa("Pessoa 50050", 0, "<Cpf>50050500511</Cpf>") & "</PessoaXSD>"}), Text.Encoding.UTF8, "application/json")).Result
+            Assert.True(resposta.IsSuccessStatusCode, resposta.Content.ReadAsStringAsync().Result)
+        Finally
+            api.Executar("DELETE FROM ConfigGerais WHERE Item_cfg = 'ConfGeral' AND Configuracao_cfg = 'WNaoDuplicarCpfCnpj'")
+        End Try
+        Assert.Equal(2, CInt(api.Executar("SELECT COUNT(*) FROM Pessoas WHERE Cpf_pes IN ('55005050051149', '50050500511')")))
+    End Sub
+
+    ''' <summary>
     ''' A bank account is refused with all its faults at once (no check digit, letters in the agency, an unknown bank and
     ''' person), when the person holds it already, and with automatic debit at a bank other than the four that allow it.
     ''' While the default account is in a shared collection no other account is made the default, nor is that one deleted;

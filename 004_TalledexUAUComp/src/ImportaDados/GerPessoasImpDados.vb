@@ -750,7 +750,7 @@ Public Class GerPessoasImpDados
                 If Not String.IsNullOrEmpty(pessoa.Cpf_pes) Then
                     ' A value not yet in the list is appended with a comma for the database query.
                     ' Otherwise it is recorded, quoted, as repeated within the file.
-                    If Not cpfCnpjExistentes.Contains(pessoa.Cpf_pes) Then
+                    If Not ("," & cpfCnpjExistentes).Contains("," & pessoa.Cpf_pes & ",") Then
                         cpfCnpjExistentes = cpfCnpjExistentes & pessoa.Cpf_pes & ","
                     Else
                         cpfCnpjRepetidosNoArquivo = cpfCnpjRepetidosNoArquivo & "'" & pessoa.Cpf_pes & "' "
