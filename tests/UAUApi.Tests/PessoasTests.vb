@@ -148,6 +148,19 @@ Public Class PessoasTests
         Assert.Equal(senha, api.Executar("SELECT Senha_pes FROM Pessoas WHERE Cod_pes = 10051"))
     End Sub
 
+    ''' <summary>The signed-in customer's password change refused by the component (data locked under the LGPD) is answered with its message, not as done.</summary>
+    <Fact>
+    Public Sub SenhaDoClienteRecusadaPeloComponenteNaoEDadaComoAlterada()
+        api.Executar("INSERT INTO Pessoas (Cod_pes, Nome_pes, Tipo_pes, Login_pes, BloqueioLgpd_Pes) VALUES (60200, 'Rita Sales', 0, '', 1)")
+        Try
+            Dim resposta = api.Cliente.PostAsync("api/v1/Pessoas/AlterarSenhaCliente", New StringContent(
+                "{""codigo_cliente"":60200,""senha"":""123456""}", Text.Encoding.UTF8, "application/json")).Result.Content.ReadAsStringAsync().Result
+            Assert.Contains("Os dados sensíveis estão bloqueados", resposta)
+        Finally
+            api.Executar("UPDATE Pessoas SET Login_pes = NULL WHERE Cod_pes = 60200")
+        End Try
+    End Sub
+
     ''' <summary>Portal credentials are not created when the sign-in carried no site user, and the person's login stays unset.</summary>
     <Fact>
     Public Sub CredenciaisDoPortalSemUsuarioDoSiteSaoRecusadas()

@@ -185,7 +185,8 @@ Namespace Pessoas
                         ' this password. For example, a login mapped to cod_pes 120 with
                         ' codigo_cliente 121 is refused.
                         If (Integer.Parse(dsPessoaCliente.Tables(0).Rows(0)("cod_pes").ToString()) = request.codigo_cliente) Then
-                            oGerPessoas.AlterarPessoaAcessoPortal(request.codigo_cliente, Nothing, request.senha, Nothing)
+                            Dim rex As ResultadoExecucao = oGerPessoas.AlterarPessoaAcessoPortal(request.codigo_cliente, Nothing, request.senha, Nothing)
+                            If Not rex.Sucesso Then Return ResponseHandler.BadRequest(rex.Mensagem, "")
                         Else
                             Return ResponseHandler.BadRequest("O código do cliente informado está diferente do cliente logado na aplicação.", "")
                         End If
