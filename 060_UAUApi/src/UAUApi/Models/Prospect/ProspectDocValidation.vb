@@ -9,7 +9,7 @@ Public Class ProspectDocValidation
 
     Public Sub New()
         RuleFor(Function(x) x.tipoProspect.ToString()).Cascade(CascadeMode.StopOnFirstFailure).NotNull().WithMessage("O tipo documento do prospect não pode estar vazio.").NotEmpty().WithMessage("O tipo documento do prospect não pode estar em branco.")
-        RuleFor(Function(x) x.registro).Cascade(CascadeMode.StopOnFirstFailure).MaximumLength(15).WithMessage("O Registro(número do documento) do prospect, deve ter no máximo 15 caracteres.")
+        RuleFor(Function(x) x.registro).Cascade(CascadeMode.StopOnFirstFailure).MaximumLength(25).WithMessage("O Registro(número do documento) do prospect, deve ter no máximo 25 caracteres.")
         ' Document type must be 1 to 4, both ends included.
         RuleFor(Function(x) x.tipoProspect).Cascade(CascadeMode.StopOnFirstFailure).InclusiveBetween(CByte(1), CByte(4)).WithMessage("O tipo de documento do prospect deve ser entre 1 e 4.")
         RuleFor(Function(x) x.codigoNacao).Cascade(CascadeMode.StopOnFirstFailure).MaximumLength(3).WithMessage("O código da nação deve possuir no máximo 3 caracteres.")
