@@ -549,19 +549,22 @@ Public Class ProspectTests
     End Sub
 
     ''' <summary>
-    ''' A prospect's document with a registry of 20 characters, which its column (ProspectDoc.Registro_ppd, 25) and the person's
-    ''' document take, passes the request's checks and goes on to the save's (refused there for the API's empty login).
+    ''' A prospect's document with a registry of 20 characters and a nation code of 5, which its columns (ProspectDoc.Registro_ppd, 25;
+    ''' CodNacao_ppd, 5) and the person's document take, passes the request's checks and goes on to the save's, which finds the
+    ''' nation and its UF (refused there for the API's empty login).
     ''' </summary>
     <Fact>
-    Public Sub DocumentoDoProspectComRegistroDeVinteCaracteresPassaAValidacao()
+    Public Sub DocumentoDoProspectComRegistroENacaoDaLarguraDasColunasPassaAValidacao()
         api.Permitir("CRPROSPECT")
         api.Executar("INSERT INTO CanalComunicacao (Num_Ccm, Descr_Ccm, AtInat_Ccm) VALUES (74000, 'Site', 0)")
+        api.Executar("INSERT INTO Nacao (Codigo_Nacao, Descr_Nacao) VALUES ('NA740', 'Nacao 74000')")
+        api.Executar("INSERT INTO CadastroUF (Desc_uf, Nome_uf, CodNacao_uf, AtInat_uf) VALUES ('Z74', 'Estado 74000', 'NA740', 0)")
         api.Executar("INSERT INTO Prospect (Num_ppt, Nome_ppt, Tipo_ppt, DataCad_ppt, UsrCad_ppt, NumCcm_ppt, CPF_ppt) VALUES (74000, 'Eva Reis', 0, '2024-05-02', 'ANA', 74000, '74000740083')")
         Dim resposta = api.Cliente.PostAsync("api/v1/Prospect/GravarProspect", New StringContent(JsonConvert.SerializeObject(New With {
             .prospect = New With {.numeroProspect = 74000, .nomeProspect = "Eva Reis", .naturezaJuridica = 0, .cpfCnpj = "74000740083", .canalComunicacao = 74000,
                 .dataCadastro = "2024-05-02", .usuarioCadastro = "ANA"},
             .prospectTelefones = {New With {.ddd = "62", .telefone = "32227400", .tipoTelefone = 0, .principal = True}},
-            .prospectDoc = {New With {.numProspect = 74000, .tipoProspect = 1, .registro = "RG-74000-12345678901", .usuarioAlterou = "ANA"}}}), Text.Encoding.UTF8, "application/json")).Result
+            .prospectDoc = {New With {.numProspect = 74000, .tipoProspect = 1, .registro = "RG-74000-12345678901", .codigoNacao = "NA740", .UF = "Z74", .usuarioAlterou = "ANA"}}}), Text.Encoding.UTF8, "application/json")).Result
 
         Assert.Contains("O usuário  não está cadastrado no UAU.", resposta.Content.ReadAsStringAsync().Result)
     End Sub

@@ -12,7 +12,7 @@ Public Class ProspectDocValidation
         RuleFor(Function(x) x.registro).Cascade(CascadeMode.StopOnFirstFailure).MaximumLength(25).WithMessage("O Registro(número do documento) do prospect, deve ter no máximo 25 caracteres.")
         ' Document type must be 1 to 4, both ends included.
         RuleFor(Function(x) x.tipoProspect).Cascade(CascadeMode.StopOnFirstFailure).InclusiveBetween(CByte(1), CByte(4)).WithMessage("O tipo de documento do prospect deve ser entre 1 e 4.")
-        RuleFor(Function(x) x.codigoNacao).Cascade(CascadeMode.StopOnFirstFailure).MaximumLength(3).WithMessage("O código da nação deve possuir no máximo 3 caracteres.")
+        RuleFor(Function(x) x.codigoNacao).Cascade(CascadeMode.StopOnFirstFailure).MaximumLength(5).WithMessage("O código da nação deve possuir no máximo 5 caracteres.")
         RuleFor(Function(x) x.usuarioAlterou).Cascade(CascadeMode.StopOnFirstFailure).NotNull().WithMessage("O usuário informado para gravação do documento do prospect não pode estar vazio.").NotEmpty().WithMessage("O usuário informado para gravação documento do prospect não pode estar em branco.")
         ' UF and codigoNacao must both be filled or both be empty. The Xor returns the object only
         ' when exactly one is empty, so Null() fails; for example, UF "SP" with an empty
