@@ -364,7 +364,7 @@ Public Class GerLancamentoFiscalImp
                 End If
 
                 ' A history longer than 500 characters after trimming fails. An empty history
-                ' fails only when the company's WHistoricoContabil setting is "Sim".
+                ' fails only when the company's WHistoricoContabil setting is "Sim", in any letter case.
                 If (lacamento.HISTORICO.Trim().Length > 500) Then
                     resultado.Mensagem = "O HISTORICO (Máximo 500 caracteres)" & vbNewLine
                     resultado.Sucesso = False
@@ -378,7 +378,7 @@ Public Class GerLancamentoFiscalImp
                         tipoHist = LstChaveValorWAgruparLancContrapartidaEmp(chaveDicionarioWAgruparLancContrapartidaEmp)
                     End If
 
-                    If (tipoHist = "Sim") Then
+                    If (tipoHist.ToUpper = "SIM") Then
                         resultado.Mensagem = "* HISTORICO (É obrigatório, conforme configuração do sistema.)" & vbNewLine
                         resultado.Sucesso = False
                     End If

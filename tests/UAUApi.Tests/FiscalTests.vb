@@ -141,4 +141,26 @@ Public Class FiscalTests
 
         Assert.Equal("2 nula", CStr(api.Executar("SELECT CAST(Tipo_ls AS VARCHAR) + ' ' + COALESCE(CAST(NumSeq_ls AS VARCHAR), 'nula') FROM LancSocietario WHERE Empresa_ls = 32754")))
     End Sub
+
+    ''' <summary>With the company's WHistoricoContabil written "SIM", an accounting entry pair with no history is refused naming the history, and nothing is written.</summary>
+    <Fact>
+    Public Sub LancamentosSemHistoricoComHistoricoObrigatorioEmMaiusculasSaoRecusados()
+        api.Permitir("CLIMPDADOS")
+        api.Executar("INSERT INTO Empresas (Codigo_emp, Desc_emp) VALUES (32764, 'Contabil 32764')")
+        api.Executar("INSERT INTO Obras (Empresa_obr, Cod_obr, Descr_obr) VALUES (32764, 'LF65', 'Sede')")
+        api.Executar("INSERT INTO ObrUsr (Emp_uo, Obr_uo, Usr_uo) VALUES (32764, 'LF65', '')")
+        api.Executar("INSERT INTO MascaraGeralEmpresa (Empresa_mge, Ano_mge, NumMsc_mge) VALUES (32764, 2024, 65000)")
+        api.Executar("INSERT INTO PlanoContas (NumMsc_plc, Ano_plc, Conta_plc, ResCnt_plc, Desc_plc) VALUES (65000, 2024, '1.1.65000', '0', 'Caixa'), (65000, 2024, '2.1.65000', '0', 'Fornecedores')")
+        api.Executar("INSERT INTO ConfigEmpresas (CodEmp_cfg, Tipo_cfg, CodTipo_cfg, Configuracao_cfg, Valor_cfg) VALUES (32764, 0, 0, 'WHistoricoContabil', 'SIM')")
+        Dim lancamento = Function(conta As String, acao As String) $"<LancamentoFiscal><Empresa>32764</Empresa><Data>2024-05-15</Data><Valor>90</Valor><Conta>{conta}</Conta>" &
+            $"<Acao>{acao}</Acao><Historico/><Obra>LF65</Obra><NumSequencia>1</NumSequencia><TipoLancamento>0</TipoLancamento><ContaContraPartida/><Doc/><NumCheque/><CategoriaMovimentacaoFinanceira/><IDLanc_LF/><OBS_LF/></LancamentoFiscal>"
+        Dim xml = "<Lancamentos xmlns=""http://www.erp.example"">" & lancamento("1.1.65000", "D") & lancamento("2.1.65000", "C") & "</Lancamentos>"
+
+        Dim log = api.Postar("Fiscal/ImportarLancamentosContabeis", Newtonsoft.Json.JsonConvert.SerializeObject(New With {.dadoslacamentos_xml = xml}))
+
+        Dim campos = XDocument.Parse(CStr(JToken.Parse(log))).Root.Elements().ToDictionary(Function(e) e.Name.LocalName, Function(e) e.Value)
+        Assert.Equal("false", campos("sucesso"))
+        Assert.Contains("HISTORICO (É obrigatório, conforme configuração do sistema.)", campos("mensagem"))
+        Assert.Equal(0, CInt(api.Executar("SELECT COUNT(*) FROM LancFiscal WHERE Empresa_lf = 32764")))
+    End Sub
 End Class
