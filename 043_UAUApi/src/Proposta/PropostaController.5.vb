@@ -104,6 +104,8 @@ Namespace Proposta
                 PropostaInfo.CorrecaoAtr_pven = proposta.correcaoAtraso
                 PropostaInfo.CorrecaoProRata_pven = proposta.correcaoProRata
                 PropostaInfo.CobrarTaxaBol_pven = proposta.cobrarTaxaBoleto
+                PropostaInfo.ValProvisaoCurto_pven = proposta.valorProvisaoCurtoPrazo.GetValueOrDefault
+                PropostaInfo.ValProvisaoLongo_pven = proposta.valorProvisaoLongoPrazo.GetValueOrDefault
                 PropostaInfo.CarenciaAtrasoCorrecao_pven = proposta.carenciaAtrasoCorrecao
                 PropostaInfo.AntecipaCorrecao_pven = proposta.antecipaCorrecao
                 PropostaInfo.CobrarJurosRecPosChave_pven = proposta.cobrarJurosRecPosChave
