@@ -52,7 +52,7 @@ Partial Public Class GerProspect
                             Return strRetorno
                         Else
 
-                            If list_cidade.Contains(.DefaultView.Fields("NumCid_pib").Value) = True Then
+                            If list_cidade.Contains(.DefaultView.Fields("NumCid_pib").Value) = True AndAlso Not list_cidade_bairro.Exists(Function(c) c.StartsWith(prospectInteresseBairros.DefaultView.Fields("NumCid_pib").Value & "|")) Then
                                 strRetorno = "A cidade [" & .DefaultView.Fields("NumCid_pib").Value & "] do interesse está sem bairro. Assim, não pode estar duplicada."
                                 Return strRetorno
                             End If

@@ -513,6 +513,31 @@ Public Class ProspectTests
         Assert.Equal(0L, CLng(api.Executar("SELECT COUNT(*) FROM ProspectInteresseBairro WHERE NumPpt_pib = 45810")))
     End Sub
 
+    ''' <summary>A prospect's interest in two neighbourhoods of one city is saved, not refused as a city without neighbourhood repeated.</summary>
+    <Fact>
+    Public Sub InteresseEmDoisBairrosDaMesmaCidadeGravado()
+        api.Permitir("CRPROSPECT")
+        api.Permitir("CRPROSPECTIMOVEL")
+        For Each comando In {
+            "INSERT INTO CanalComunicacao (Num_Ccm, Descr_Ccm, AtInat_Ccm) VALUES (53000, 'Site', 0)",
+            "INSERT INTO Prospect (Num_ppt, Nome_ppt, Tipo_ppt, DataCad_ppt, UsrCad_ppt, NumCcm_ppt, CPF_ppt) VALUES (53000, 'Ana Brito', 0, '2024-05-02', 'ANA', 53000, '53000530070')",
+            "INSERT INTO PrdSrv (NumProd_psc, Descricao_psc) VALUES (53000, 'Sala 53000')",
+            "INSERT INTO Cidades (Num_cid, Desc_cid, DescUF_cid) VALUES (53000, 'Anapolis', 'GO')",
+            "INSERT INTO Bairro (Num_brr, NumCid_brr, Desc_brr) VALUES (53000, 53000, 'Centro'), (53001, 53000, 'Jundiai')",
+            "INSERT INTO Pessoas (Cod_pes, Nome_pes, Tipo_pes) VALUES (53002, 'Rui Vendas', 0)"}
+            api.Executar(comando)
+        Next
+        api.Postar("Prospect/GravarProspect", JsonConvert.SerializeObject(New With {
+            .prospect = New With {.numeroProspect = 53000, .nomeProspect = "Ana Brito", .naturezaJuridica = 0, .cpfCnpj = "53000530070", .canalComunicacao = 53000,
+                .dataCadastro = "2024-05-02", .usuarioCadastro = "ANA", .numeroResponsavel = 53002},
+            .permitirResponsavelSemEstrutura = True, .prospectTelefones = {New With {.ddd = "62", .telefone = "32225300", .tipoTelefone = 0, .principal = True}},
+            .prospectInteresse = New With {.numeroInteresse = 0, .dataCadastro = "2024-05-03", .interessadoEm = 1, .faixaPrecoInicial = 100000, .faixaPrecoFinal = 200000},
+            .prospectInteresseProdutos = {New With {.numeroProduto = 53000}},
+            .prospectInteresseBairros = {New With {.numeroCidade = 53000, .numeroBairro = 53000}, New With {.numeroCidade = 53000, .numeroBairro = 53001}}}))
+
+        Assert.Equal(2L, CLng(api.Executar("SELECT COUNT(*) FROM ProspectInteresseBairro WHERE NumPpt_pib = 53000")))
+    End Sub
+
     ''' <summary>The people offered for a prospect: those no prospect holds yet and the prospect's own, not another prospect's.</summary>
     <Fact>
     Public Sub PessoasPorProspectLivresOuDoProprio()
