@@ -1881,12 +1881,12 @@ Public Class GerUsuarios
             Dim objUsrProg As New UsrProg
 
             ' Replaces the target's UsrProg rows with the origin's rows for active programs
-            ' (AtInat_prg = 0). It then writes one permission log row for each origin UsrProg row
-            ' loaded by ConsultarPermissaoUsrOrigem, which has no program filter.
+            ' (AtInat_prg = 0). It then writes one permission log row for each UsrProg row the
+            ' target now holds, so a right in an inactive program, not copied, is not logged.
             ExcluirPermissaoPorUsuario(usr.UsrInfo.Login_usr)
             CopiarPermissaoUsuario(usr)
 
-            objUsrProg = ConsultarPermissaoUsrOrigem(usr.LoginUsrOrigem)
+            objUsrProg = ConsultarPermissaoUsrOrigem(usr.UsrInfo.Login_usr)
 
             While Not objUsrProg.DefaultView.EOF
                 Dim objLogPermissaoInfo As New LogPermissaoInfo
