@@ -285,9 +285,13 @@ Partial Public Class GerProspect
 
             End With
 
-            ' The change comment is written from both objects before the result is returned. It is
-            ' written even if the caller never saves the address.
-            GravaComentarioAlteracaoPessoasEndereco(oPesEnderecoInfo, oProspEnderecoInfo, strUsuarioLogado)
+            ' The change comment compares the person's stored address of this type, read before the
+            ' caller replaces it, with the prospect's. It is written even if the caller never saves
+            ' the address; a person with no stored address of this type gets none.
+            Dim oPesEnderecoAnterior As New Repositorio.PesEndereco
+            If oPesEnderecoAnterior.LoadByPrimaryKey(codPessoa, oProspEnderecoInfo.Tipo_pend) Then
+                GravaComentarioAlteracaoPessoasEndereco(oPesEnderecoAnterior.GetInfoData, oProspEnderecoInfo, strUsuarioLogado)
+            End If
 
             Return oPesEnderecoInfo
 

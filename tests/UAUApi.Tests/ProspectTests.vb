@@ -538,6 +538,26 @@ Public Class ProspectTests
         Assert.Equal(2L, CLng(api.Executar("SELECT COUNT(*) FROM ProspectInteresseBairro WHERE NumPpt_pib = 53000")))
     End Sub
 
+    ''' <summary>A prospect saved with its linked person updated (atualizarPessoas) comments on the person the address it had before and the one it takes.</summary>
+    <Fact>
+    Public Sub EnderecoDaPessoaAtualizadoPeloProspectComentaOAnterior()
+        api.Permitir("CRPROSPECT")
+        For Each comando In {
+            "INSERT INTO CanalComunicacao (Num_Ccm, Descr_Ccm, AtInat_Ccm) VALUES (53010, 'Site', 0)",
+            "INSERT INTO Pessoas (Cod_pes, Nome_pes, Tipo_pes, Cpf_pes) VALUES (53010, 'Rita Lobo', 0, '53010530196')",
+            "INSERT INTO PesEndereco (CodPes_pend, Tipo_pend, Endereco_pend) VALUES (53010, 0, 'Rua Antiga')",
+            "INSERT INTO Prospect (Num_ppt, Nome_ppt, Tipo_ppt, DataCad_ppt, UsrCad_ppt, NumCcm_ppt, CPF_ppt, CodPes_ppt) VALUES (53010, 'Rita Lobo', 0, '2024-05-02', 'ANA', 53010, '53010530196', 53010)"}
+            api.Executar(comando)
+        Next
+        api.Postar("Prospect/GravarProspect", JsonConvert.SerializeObject(New With {.atualizarPessoas = True,
+            .prospect = New With {.numeroProspect = 53010, .nomeProspect = "Rita Lobo", .naturezaJuridica = 0, .cpfCnpj = "53010530196", .canalComunicacao = 53010,
+                .numeroCliente = 53010, .dataCadastro = "2024-05-02", .usuarioCadastro = "ANA"},
+            .prospectEnderecoPrincipal = New With {.logradouro = "Rua Nova"},
+            .prospectTelefones = {New With {.ddd = "62", .telefone = "32225301", .tipoTelefone = 0, .principal = True}}}))
+
+        Assert.Equal(1, CInt(api.Executar("SELECT COUNT(*) FROM Comentario WHERE NumDoc_Com = 'PESSOAS 53010' AND Comentario_Com LIKE '%Endereço | Rua Antiga | Rua Nova%'")))
+    End Sub
+
     ''' <summary>The people offered for a prospect: those no prospect holds yet and the prospect's own, not another prospect's.</summary>
     <Fact>
     Public Sub PessoasPorProspectLivresOuDoProprio()
