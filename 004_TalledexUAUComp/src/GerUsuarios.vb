@@ -1260,9 +1260,9 @@ Public Class GerUsuarios
 
     ''' <summary>
     ''' A login with no row, or an unchanged flag, ends with Sucesso True. Otherwise the checks run
-    ''' in this order: pending items, the one-department rule when marking, the department query,
-    ''' open attendances, then commission hierarchy. Each returns its result, as a refusal (Sucesso
-    ''' False), as soon as it reports Sucesso True.
+    ''' in this order: pending items, the one-department rule when marking, another representative
+    ''' of the department when marking, open attendances, then commission hierarchy. Each returns
+    ''' its result, as a refusal (Sucesso False), as soon as it reports Sucesso True.
     ''' </summary>
     Private Function PermitirAlterarRepDepartamento(login As String, marcouRepresentaDepartamento As Boolean, departamento As String) As Usuario.ResultadoExecucaoUsuario
         Dim objUsuario As Usuarios
@@ -1297,7 +1297,7 @@ Public Class GerUsuarios
             End If
 
             objResultado = ConsultaRepresentanteDepartamento(login, departamento, marcouRepresentaDepartamento)
-            If objResultado.Sucesso Then
+            If marcouRepresentaDepartamento AndAlso objResultado.Sucesso Then
                 objResultado.Sucesso = False
                 Return objResultado
             End If
@@ -2417,6 +2417,7 @@ Public Class GerUsuarios
                 .Joins("UsrLot").Login_usr.JoinColumn = UsrLot.ColumnNames.User_ul
                 .Where.RepresentaDepartamento_usr.Value = representaDepartamento
                 .Where.Login_usr.Value = login
+                .Where.Login_usr.Operator = WhereParameter.Operand.Not_Equal
 
                 Dim objUsrLot As New UsrLot
                 objUsrLot.Where.Depto_ul.Value = depto

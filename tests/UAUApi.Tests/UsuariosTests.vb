@@ -434,6 +434,18 @@ Public Class UsuariosTests
         Assert.Equal(0, CInt(api.Executar("SELECT RepresentaDepartamento_usr FROM Usuarios WHERE Login_usr = 'U50040'")))
     End Sub
 
+    ''' <summary>A user of a department that has a representative is not made its representative too: the refusal names the one it has.</summary>
+    <Fact>
+    Public Sub SegundoRepresentanteDoDepartamentoRecusado()
+        api.Executar("INSERT INTO Usuarios (Login_usr, Nome_usr, Email_usr, Status_usr, RepresentaGrupo_usr, RepresentaDepartamento_usr) VALUES ('U68000', 'Ana', 'a@x.com.br', 0, 0, 1), ('U68001', 'Beto', 'b@x.com.br', 0, 0, 0)")
+        api.Executar("INSERT INTO UsrLot (User_ul, Depto_ul, Cargo_ul) VALUES ('U68000', 'D6800', 'C6800'), ('U68001', 'D6800', 'C6800')")
+        Dim corpo = "{""tipo_acao"":1,""usr"":{""EmailOriginal"":""b@x.com.br"",""Departamento"":""D6800"",""UsrInfo"":{""Login_usr"":""U68001"",""Nome_usr"":""Beto"",""Email_usr"":""b@x.com.br"",""Status_usr"":0," &
+            """Anexos_usr"":0,""CodPes_usr"":0,""RepresentaGrupo_usr"":0,""RepresentaDepartamento_usr"":true,""DataCad_usr"":""2024-01-01"",""DataAlt_usr"":""2024-01-01"",""DataloginUau_usr"":""2024-01-01""}}}"
+
+        Assert.Contains("já possui representante: U68000", api.Postar("Usuarios/GravarUsuario", corpo))
+        Assert.Equal(0, CInt(api.Executar("SELECT RepresentaDepartamento_usr FROM Usuarios WHERE Login_usr = 'U68001'")))
+    End Sub
+
     ''' <summary>A login no user has does not use the security module: the answer is false, not a server error.</summary>
     <Fact>
     Public Sub LoginSemUsuarioNaoUsaOModuloSeguranca()
