@@ -614,4 +614,14 @@ Public Class ProspectTests
         Assert.Contains("O usuário  não está cadastrado no UAU.", resposta.Content.ReadAsStringAsync().Result)
     End Sub
 
+    ''' <summary>A phone held by the prospect's own person, named in the request, is not taken for another prospect's (Nenhum, 0).</summary>
+    <Fact>
+    Public Sub TelefoneDaPropriaPessoaDoProspectNaoEDeOutroProspect()
+        api.Executar("INSERT INTO Pessoas (Cod_pes, Nome_pes) VALUES (68010, 'Dono')")
+        api.Executar("INSERT INTO PesTel (Pes_tel, Ddd_tel, Fone_tel, Tipo_tel, Principal_tel) VALUES (68010, '62', '36801000', 0, 1)")
+        api.Executar("INSERT INTO Prospect (Num_ppt, Nome_ppt, Tipo_ppt, DataCad_ppt, UsrCad_ppt, CodPes_ppt) VALUES (68011, 'Dono', 0, '2024-05-02', 'ANA', 68010)")
+        Dim telefones = "[{\""ProspectTel\"":[{\""DDD_ptl\"":\""System.String\"",\""Fone_ptl\"":\""System.String\"",\""Ramal_ptl\"":\""System.String\"",\""Tipo_ptl\"":\""System.String\""}]}]"
+
+        Assert.Equal("0", api.Postar("Prospect/ValidarTelefoneProspect", "{""num_prosp"":68011,""d_d_d"":""62"",""telefone"":""36801000"",""cod_pes"":68010,""dsprosp_tel_json"":""" & telefones & """}"))
+    End Sub
 End Class
