@@ -584,7 +584,12 @@ Public Class GerRevisaoProgramada
                     Tm.BeginTransaction()
 
                     Dim NumeroManutencao As Integer = GerarManutencaoPatrimonio(CodEmp, CodObr, NumeroPatrimonio, Usuario)
-                    GerarItensManutencaoPatrimonio(NumeroManutencao, NumeroPatrimonio, RevisProgInfo)
+                    ' A revision with no item to change, review or lubricate generates nothing: its message is returned.
+                    resultado = GerarItensManutencaoPatrimonio(NumeroManutencao, NumeroPatrimonio, RevisProgInfo)
+                    If resultado.QuantidadeMensagens > 0 Then
+                        Tm.RollbackTransaction()
+                        Return resultado
+                    End If
 
                     'Alterar o Status da Revisão Programada
                     RevisProgInfo.Status_RevProg = 3

@@ -32,6 +32,25 @@ Public Class RevisaoProgramadaTests
         Assert.Equal(3, CInt(api.Executar("SELECT Status_RevProg FROM RevisaoProgramada WHERE NumPat_RevProg = 3001")))
     End Sub
 
+    ''' <summary>An approved revision whose only item is a cleaning one generates no empty maintenance and stays approved.</summary>
+    <Fact>
+    Public Sub RevisaoSoComLimpezaNaoGeraManutencaoVazia()
+        For Each comando In {
+            "INSERT INTO InsumosGeral (Cod_ins, Descr_ins) VALUES ('I54100', 'Caminhao'), ('L54100', 'Lavagem')",
+            "INSERT INTO Unidade (Cod_Un, Descricao_Un) VALUES ('U5410', 'Unidade')",
+            "INSERT INTO SubGrupoPatrimonio (Codigo_SubGrPat, Descricao_SubGrPat) VALUES (54100, 'Caminhoes')",
+            "INSERT INTO RevisaoGeral (Codigo_RevGer, Descricao_RevGer) VALUES (54100, 'Lavagem')",
+            "INSERT INTO Patrimonio (Num_Pat, Empresa_Pat, Obra_Pat, CodIns_Pat, CodPat_Pat, Status_Pat) VALUES (54100, 32753, '54100', 'I54100', 'CAM-54', 0)",
+            "INSERT INTO Equipamento (NumPat_Equ, Placa_Equ) VALUES (54100, 'ABC5410')",
+            "INSERT INTO RevisaoProgramada (NumPat_RevProg, CodRevPat_RevProg, Num_RevProg, Programacao_RevProg, Status_RevProg, DataAlt_RevProg, UsrAlt_RevProg) VALUES (54100, 54100, 1, 0, 2, '2024-05-02', 'ANA')",
+            "INSERT INTO ItensRevisaoProgramada (CodRevProg_ItensRevProg, NumPat_ItensRevProg, NumRevProg_ItensRevProg, NumSeq_ItensRevProg, CodIns_ItensRevProg, Quantidade_ItensRevProg, CodUn_ItensRevProg, CodSubGrPat_ItensRevProg, Tarefa_ItensRevProg) VALUES (54100, 54100, 1, 1, 'L54100', 1, 'U5410', 54100, 3)"}
+            api.Executar(comando)
+        Next
+
+        Assert.Contains("Trocar", api.Postar("RevisaoProgramada/GerarManutencaoPatrimonio", "{""numero_revisao"": 1, ""codigo_revisao"": 54100, ""numero_patrimonio"": 54100, ""usuario"": ""ANA""}"))
+        Assert.Equal("0 2", CStr(api.Executar("SELECT CAST((SELECT COUNT(*) FROM Manutencao WHERE NumPat_Mnt = 54100) AS VARCHAR) + ' ' + CAST(Status_RevProg AS VARCHAR) FROM RevisaoProgramada WHERE NumPat_RevProg = 54100")))
+    End Sub
+
     ''' <summary>
     ''' A new programmed revision takes the asset's next number; saving its items updates those sent, inserts the new ones
     ''' and drops a left-out one of origin 2; deleting the revision deletes its items too.
