@@ -116,6 +116,10 @@ Namespace Proposta
                     If Not IsDBNull(propParcelas.DefaultView.Fields("Data_ppar").Value) Then .dataVencimento = propParcelas.DefaultView.Fields("Data_ppar").Value
                     If Not IsDBNull(propParcelas.DefaultView.Fields("GrupoIdx_ppar").Value) Then .planoIndexParcela = propParcelas.DefaultView.Fields("GrupoIdx_ppar").Value
                     If Not IsDBNull(propParcelas.DefaultView.Fields("GrupoParc_ppar").Value) Then .grupoParcela = propParcelas.DefaultView.Fields("GrupoParc_ppar").Value
+                    If Not IsDBNull(propParcelas.DefaultView.Fields("CobrarMulta_ppar").Value) Then .cobrarMulta = propParcelas.DefaultView.Fields("CobrarMulta_ppar").Value
+                    If Not IsDBNull(propParcelas.DefaultView.Fields("CobrarJurosAtr_ppar").Value) Then .cobrarJurosAtraso = propParcelas.DefaultView.Fields("CobrarJurosAtr_ppar").Value
+                    If Not IsDBNull(propParcelas.DefaultView.Fields("CobrarImposto_ppar").Value) Then .cobrarImposto = propParcelas.DefaultView.Fields("CobrarImposto_ppar").Value
+                    If Not IsDBNull(propParcelas.DefaultView.Fields("CobrarCPMF_ppar").Value) Then .cobrarCPMF = propParcelas.DefaultView.Fields("CobrarCPMF_ppar").Value
                     If Not IsDBNull(propParcelas.DefaultView.Fields("TotParcGrupo_ppar").Value) Then .qtdTotalGrupo = propParcelas.DefaultView.Fields("TotParcGrupo_ppar").Value
                     If Not IsDBNull(propParcelas.DefaultView.Fields("DtJurosComJuros_ppar").Value) Then .jurosComJuros = propParcelas.DefaultView.Fields("DtJurosComJuros_ppar").Value
                     If Not IsDBNull(propParcelas.DefaultView.Fields("CarenciaAtraso_ppar").Value) Then .carenciaAtraso = propParcelas.DefaultView.Fields("CarenciaAtraso_ppar").Value
