@@ -149,11 +149,12 @@ Partial Public Class GerProspect
             'Calculandoo Numeral do Histórico de Responsáveis
             Dim glVProspectHistoricoRespons As New Talledex.UAU.Repositorio.ProspectHistoricoRespons
             With glVProspectHistoricoRespons
-                ' The number is the maximum Num_phr over every row the query loads plus one, not a
-                ' per-prospect count. For example, 41 gives 42, and no rows at all give 1.
+                ' The number is the prospect's highest Num_phr plus one, as the key is the prospect
+                ' and the number. For example, 41 gives 42, and a prospect with no rows gets 1.
                 .Aggregate.Num_phr.Function = Talledex.UAU.DAL.AggregateParameter.Func.Max
                 .Aggregate.Num_phr.Alias = "MaxProspHistResp"
-                .Query.Load()
+                .Where.NumProsp_phr.Value = Info.NumProsp_phr
+                .Query.Load("AND")
 
                 'Caso não venha nada Já define como um
                 If .IsColumnNull("MaxProspHistResp") Then
@@ -434,8 +435,7 @@ Partial Public Class GerProspect
                             Case GerarHistPara.Prospect
                                 .NumProsp_phr = intNumProsp
                                 ' The same Info object is reused for the spouse row. Each insert
-                                ' recomputes Num_phr, so with a maximum of 41 the prospect gets 42
-                                ' and the spouse gets 43.
+                                ' recomputes Num_phr within its own prospect.
                                 InserirProspectHistoricoRespons(oHistoricoRespons)
                             Case GerarHistPara.Conjuge
                                 ' With no spouse found, Conjuge inserts nothing at all.

@@ -115,6 +115,14 @@ Public Class ProspectTests
         Assert.Equal("2", api.Executar("SELECT Num_pca FROM ProspectComentAcomp WHERE NumProsp_ppa = 70500 AND Comentario_pca = 'Segundo'"))
     End Sub
 
+    ''' <summary>A prospect's responsible history is numbered within the prospect, whatever other prospects hold.</summary>
+    <Fact>
+    Public Sub HistoricoDeResponsavelENumeradoPorProspect()
+        api.Executar("INSERT INTO ProspectHistoricoRespons (NumProsp_phr, Num_phr, CodPesRespons_phr, DataCad_phr, UsrCad_phr) VALUES (55801, 9, 55802, '2024-05-02', 'ANA')")
+        api.Postar("Prospect/DefinirResponsavel", "{""cod_responsavel"":55802,""num_prosp"":55800,""usr_cad"":""ana""}")
+        Assert.Equal("1", api.Executar("SELECT Num_phr FROM ProspectHistoricoRespons WHERE NumProsp_phr = 55800"))
+    End Sub
+
     ''' <summary>
     ''' A responsible set on a prospect is stored on it with an open history row under the user in capitals (both read
     ''' back); the history row is then closed with a note.
