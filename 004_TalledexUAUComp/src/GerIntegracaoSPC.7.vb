@@ -389,6 +389,7 @@ Optional blnMaxValor As Boolean = False) As String
             'SETANDO O NÚMERO PARA O CAMPO NUM_OCV            
             ocorrenciaVinculo.Aggregate.Num_ocv.Function = DAL.AggregateParameter.Func.Max
             ocorrenciaVinculo.Aggregate.Num_ocv.Alias = "MaxNum"
+            ocorrenciaVinculo.Where.NumDoc_ocv.Value = codDoc
             ocorrenciaVinculo.Query.Load("AND")
             If ocorrenciaVinculo.IsColumnNull("MaxNum") Then
                 ocorrenciaVinculoInfo.Num_ocv = 1

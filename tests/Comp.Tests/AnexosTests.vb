@@ -18,4 +18,18 @@ Public Class AnexosTests
         Assert.True(gravado.Query.Load())
         Assert.Equal(gravado.Num_arq, info.Num_arq)
     End Sub
+
+    ''' <summary>
+    ''' The blocking occurrence an SPC send links to a person (GerIntegracaoSPC.InsereOcorrenciaDeBloqueio, behind the
+    ''' SPC sends the API's tests can't reach) is numbered within the person's document, whatever other documents hold.
+    ''' </summary>
+    <Fact>
+    Public Sub OcorrenciaDeBloqueioENumeradaPeloDocumento()
+        _banco.Executar("INSERT INTO OcorrenciaVinculo (Num_ocv, NumDoc_ocv, Status_ocv, NumOco_ocv) VALUES (9, 'PESSOAS 55901', 0, 55902)")
+        Call New Talledex.UAU.Comp.GerIntegracaoSPC().InsereOcorrenciaDeBloqueio(55902, 0, "", "ANA", New Talledex.UAU.Comp.DTOParcelaTitular With {.CodPes = 55900})
+        Dim gravada As New Talledex.UAU.Repositorio.OcorrenciaVinculo
+        gravada.Where.NumDoc_ocv.Value = "PESSOAS 55900"
+        Assert.True(gravada.Query.Load())
+        Assert.Equal(1, gravada.Num_ocv)
+    End Sub
 End Class
