@@ -177,7 +177,7 @@ Partial Public Class GerPessoas
     Public Function ConsultaNumeroSalarioComCapNull(ByVal codigo As Integer) As Integer
         Try
             Dim strSql As String = "SELECT Num_SalF FROM SalarioFunc " & String.Format("WHERE CodPes_SalF = {0} ", codigo) +
-             "  AND NumCapRH_SalF IS NULL UNION ALL SELECT COUNT(Num_SalF) + 1 AS Num_SalF FROM SalarioFunc " & String.Format("WHERE CodPes_SalF = {0} ", codigo) + "HAVING SUM(CASE WHEN NumCapRH_SalF IS NULL THEN 1 ELSE 0 END) = 0"
+             "  AND NumCapRH_SalF IS NULL UNION ALL SELECT MAX(Num_SalF) + 1 AS Num_SalF FROM SalarioFunc " & String.Format("WHERE CodPes_SalF = {0} ", codigo) + "HAVING SUM(CASE WHEN NumCapRH_SalF IS NULL THEN 1 ELSE 0 END) = 0"
 
             Dim rsSalarioFunc As New Repositorio.SalarioFunc()
             rsSalarioFunc.loadDefaultView(strSql)

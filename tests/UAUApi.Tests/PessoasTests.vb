@@ -445,6 +445,25 @@ Public Class PessoasTests
     End Sub
 
     ''' <summary>
+    ''' A stored person's income is saved under the number after the person's highest one, though a lower number went with
+    ''' its employee record: the person holds only income 2, an employee's, and the new one takes 3.
+    ''' </summary>
+    <Fact>
+    Public Sub RendaDaPessoaTomaONumeroAposOMaiorDaPessoa()
+        api.Executar("INSERT INTO Usuarios (Login_usr, Nome_usr) VALUES ('U55810', 'Cadastro 55810')")
+        api.Executar("INSERT INTO Pessoas (Cod_pes, Nome_pes, Tipo_pes, Cpf_pes) VALUES (55810, 'Rita Sales', 0, '55810001823')")
+        api.Executar("INSERT INTO PesFis (Cod_pf, Sexo_pf) VALUES (55810, 1)")
+        api.Executar("INSERT INTO Indices (Cod_idx, Descr_idx, AtInat_idx) VALUES ('R558', 'Real 558', 0)")
+        api.Executar("INSERT INTO SalarioFunc (CodPes_SalF, Num_SalF, NumCapRH_SalF, Renda_SalF, Moeda_SalF) VALUES (55810, 2, 55811, 900, 'R558')")
+        Dim texto = api.Postar("Pessoas/GravarPessoa", "{""info_pes"":{""cod_pes"":55810,""nome_pes"":""Rita Sales"",""tipo_pes"":0,""cpf_pes"":""55810001823"",""usrcad_pes"":""U55810"",""usralt_pes"":""U55810""," &
+            """dataalt_pes"":""2024-02-01"",""dtcad_pes"":""2024-01-10"",""status_pes"":1,""atinat_pes"":0,""cadastradoprefeituragyn_pes"":false,""habilitadoriscosacado_pes"":false}," &
+            """info_pesfis"":{""cod_pf"":55810,""sexo_pf"":1,""estciv_pf"":0,""renda_pf"":{""moeda_renda_pf"":""R558"",""valor_renda_pf"":1500}}}")
+
+        Assert.True(JObject.Parse(texto).Value(Of Boolean)("Sucesso"), texto)
+        Assert.Equal("3", api.Executar("SELECT Num_SalF FROM SalarioFunc WHERE CodPes_SalF = 55810 AND NumCapRH_SalF IS NULL"))
+    End Sub
+
+    ''' <summary>
     ''' A person's portal access is refused with nothing to change, with an invalid e-mail, and for a person whose data is
     ''' locked under the LGPD; nothing is changed.
     ''' </summary>
