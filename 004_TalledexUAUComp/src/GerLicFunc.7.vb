@@ -418,7 +418,7 @@ Partial Public Class GerLicFunc
                 .Query.OpenParenthesis()
 
                 Param = New WhereParameter("DataRet_LF", LicFunc.Parameters.DataRet_LF, Operand.Igual)
-                Param.Operator = Operand.Is_Not_Null
+                Param.Operator = Operand.Is_Null
                 .Query.AddWhereParemeter(Param)
 
                 Param = New WhereParameter("DataRet_LF", LicFunc.Parameters.DataRet_LF, Operand.Maior_igual)

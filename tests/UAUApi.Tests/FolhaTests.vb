@@ -125,4 +125,27 @@ Public Class FolhaTests
         Assert.Equal({"Dias alocados maior que a quantidade de dias no mês. Dias não trabalhados: 0. Dias já alocados: 20"}, recusas.Select(Function(r) String.Join("|", r("Motivo"))))
         Assert.Equal(10, CInt(api.Executar("SELECT Qtde_CapRhAloc FROM CapRhAlocacao WHERE NumCapRh_CapRhAloc = 70001 AND Obra_CapRhAloc = 'AO7'")))
     End Sub
+
+    ''' <summary>
+    ''' An employee on a leave still open (no return date) since before the month counts the whole month as not worked, paid by
+    ''' social security past the motive's 15 days: an allocation of 10 days that month is refused.
+    ''' </summary>
+    <Fact>
+    Public Sub AfastamentoEmAbertoContaOMesComoNaoTrabalhado()
+        api.Permitir("FLALOCACAOMAODEOBRA")
+        api.Executar("INSERT INTO Empresas (Codigo_emp, Desc_emp) SELECT 32752, 'Empresa 32752' WHERE NOT EXISTS (SELECT 1 FROM Empresas WHERE Codigo_emp = 32752)")
+        api.Executar("UPDATE Empresas SET CGC_emp = '32752000100' WHERE Codigo_emp = 32752")
+        api.Executar("INSERT INTO EmpRH (Empresa_erh, DataUltMes_erh) VALUES (32752, '2024-04-01')")
+        api.Executar("INSERT INTO Obras (Empresa_obr, Cod_obr, Descr_obr) VALUES (32752, 'AF1', 'Sede')")
+        api.Executar("INSERT INTO ObrUsr (Emp_uo, Obr_uo, Usr_uo) VALUES (32752, 'AF1', '')")
+        api.Executar("INSERT INTO CapacitacaoRH (Num_CapRH, CodPes_CapRH, Empresa_CapRH, Obra_CapRH, MatFunc_CapRH, DtAdimissao_CapRH) VALUES (46000, 46000, 32752, 'AF1', '46000', '2020-01-01')")
+        api.Executar("INSERT INTO LotacaoTributaria (Num_LotTrib, EmpObr_LotTrib, CodObr_LotTrib, DataInicio_LotTrib) VALUES (32752, 32752, 'AF1', '2020-01-01')")
+        api.Executar("INSERT INTO MotivoLic (NumMot_MotL, Num_MotL, Descricao_MotL, DiasIden_MotL, CodMotAfast_MotL) VALUES (46000, 46, 'Doença', 15, '03')")
+        api.Executar("INSERT INTO LicFunc (NumCapRH_LF, Num_LF, NumMot_LF, DataIni_LF) VALUES (46000, 1, 46000, '2024-03-01')")
+
+        Dim recusas = JArray.Parse(api.Postar("Folha/GravarAlocacaoMaoObra", "{""ListaAlocacao"":[{""CodEmpresaLotacao"":32752,""Matricula"":""46000""," &
+            """MesFolha"":""2024-05-17"",""CodEmpresaAlocacao"":32752,""CodObraAlocacao"":""AF1"",""QtdeAlocada"":10}]}"))
+
+        Assert.Equal({"Dias alocados maior que a quantidade de dias no mês. Dias não trabalhados: 31. Dias já alocados: 0"}, recusas.Select(Function(r) String.Join("|", r("Motivo"))))
+    End Sub
 End Class
