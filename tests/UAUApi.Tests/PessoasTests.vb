@@ -574,7 +574,6 @@ Public Class PessoasTests
     <Fact>
     Public Sub ContaBancariaExcluidaComDireitoDeExclusaoEmGEBCOPES()
         api.Permitir("GEBCOPES")
-        api.Executar("DELETE FROM UsrProg WHERE User_up = '' AND Prog_up = 'GECCOR'")
         api.Executar("INSERT INTO Pessoas (Cod_pes, Nome_pes, Tipo_pes) VALUES (72000, 'Rui Paz', 0)")
         api.Executar("INSERT INTO Bancos (Numero_banco, Nome_banco) SELECT 9972, 'Banco 9972' WHERE NOT EXISTS (SELECT 1 FROM Bancos WHERE Numero_banco = 9972)")
         api.Executar("INSERT INTO PesBanco (Pes_pcb, Banco_pcb, Agencia_pcb, Conta_pcb, Padrao_pcb, NomeAg_pcb, TipoConta_pcb, DebitoAutomatico_pcb) VALUES (72000, 9972, '0001', '7200-0', 0, 'Centro', 0, 0)")
