@@ -1149,14 +1149,14 @@ Public Class GerUsuarios
         Try
 
             ' Sucesso True means the user is UsrResp_CfgAtdWeb of an active configuration
-            ' (AtInat_CfgAtdWeb = 1). The message says where to change it.
+            ' (AtInat_CfgAtdWeb = 0). The message says where to change it.
             objResultado = New Usuario.ResultadoExecucaoUsuario
             objConfigAtdWeb = New ConfigAtendimentoUAUWEB
             With objConfigAtdWeb
                 .Joins.Add("Usuarios")
 
                 .Joins("Usuarios").UsrResp_CfgAtdWeb.JoinColumn = Usuarios.ColumnNames.Login_usr
-                .Where.AtInat_CfgAtdWeb.Value = 1
+                .Where.AtInat_CfgAtdWeb.Value = 0
                 objUsuario = New Usuarios
                 objUsuario.Where.Login_usr.Value = login
                 .Query.AddWhereParemeter(objUsuario.Where.Login_usr)

@@ -446,6 +446,22 @@ Public Class UsuariosTests
         Assert.Equal(0, CInt(api.Executar("SELECT RepresentaDepartamento_usr FROM Usuarios WHERE Login_usr = 'U68001'")))
     End Sub
 
+    ''' <summary>A user responsible in the active (AtInat 0) web service configuration is not made inactive: the refusal tells where to change it.</summary>
+    <Fact>
+    Public Sub ResponsavelDoAtendimentoWebNaoInativado()
+        api.Executar("INSERT INTO Usuarios (Login_usr, Nome_usr, Email_usr, Status_usr, RepresentaGrupo_usr) VALUES ('U66500', 'Ana', 'a@x.com.br', 0, 0)")
+        api.Executar("INSERT INTO ConfigAtendimentoUAUWEB (AtInat_CfgAtdWeb, UsrResp_CfgAtdWeb, NumCanalComunicacao_CfgAtdWeb) VALUES (0, 'U66500', 66500)")
+        Dim corpo = "{""tipo_acao"":1,""usr"":{""MarcouInativarUsuario"":true,""EmailOriginal"":""a@x.com.br"",""UsrInfo"":{""Login_usr"":""U66500"",""Nome_usr"":""Ana"",""Email_usr"":""a@x.com.br"",""Status_usr"":1," &
+            """RepresentaGrupo_usr"":0,""DataAlt_usr"":""2024-01-01""}}}"
+
+        Try
+            Assert.Contains("está sendo utilizado no cadastro de atendimento do UAU Web", api.Postar("Usuarios/GravarUsuario", corpo))
+            Assert.Equal(0, CInt(api.Executar("SELECT Status_usr FROM Usuarios WHERE Login_usr = 'U66500'")))
+        Finally
+            api.Executar("DELETE FROM ConfigAtendimentoUAUWEB WHERE UsrResp_CfgAtdWeb = 'U66500'")
+        End Try
+    End Sub
+
     ''' <summary>A login no user has does not use the security module: the answer is false, not a server error.</summary>
     <Fact>
     Public Sub LoginSemUsuarioNaoUsaOModuloSeguranca()
