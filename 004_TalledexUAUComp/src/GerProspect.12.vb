@@ -132,12 +132,15 @@ Partial Public Class GerProspect
     End Function
 
 
+    ' Repeat of EnumTelefoneProspect in GerProspect.18.vb, numbered as the API's model and client read it.
+#If False Then
     Enum EnumTelefoneProspect
         Nenhum
         ProspectAtual
         OutroProspect
         OutraPessoa
     End Enum
+#End If
 
     ''' <summary>
     ''' Função para Validar Telefone de Prospect

@@ -16,14 +16,13 @@ Partial Public Class GerProspect
         DtCadastro = 3
         DtUltAcomp = 4   'SCTASK0022232
     End Enum
-    ' Repeat of EnumExcluirProspect in GerProspect.vb, which stays beside ExcluirProspect.
-#If False Then
+    ' The codes ExcluirProspect answers with, as the API's model and client number them (the repeat in
+    ' GerProspect.vb numbers them otherwise and stands under #If False).
     Public Enum EnumExcluirProspect
         Excluido = 0
         ErrorGrupoRelacionamento = 1
         ErrorPropostaVenda = 2
     End Enum
-#End If
 
     Public Enum EnumTipoProspect
         Fisica = 0
@@ -36,8 +35,8 @@ Partial Public Class GerProspect
         OutraPessoa = 2
     End Enum
 
-    ' Repeat of EnumTelefoneProspect in GerProspect.12.vb, which stays beside the function that returns it.
-#If False Then
+    ' The codes ValidarTelefoneProspect answers with, as the API's model and client number them (the
+    ' shorter repeat in GerProspect.12.vb numbers them otherwise and stands under #If False).
     Public Enum EnumTelefoneProspect
         Nenhum = 0
         OutroProspect = 1
@@ -46,7 +45,6 @@ Partial Public Class GerProspect
         'Chamado 35196 - notas fiscais com telefone diferente dos cadastrados // 303401
         OutroTelefonePrincipalProspectAtual = 4
     End Enum
-#End If
 
     Public Enum EnumTipoTelefoneProspect
         Residencial = 0

@@ -227,11 +227,14 @@ Partial Public Class GerProspect
         End Try
     End Sub
 
+    ' Repeat of EnumExcluirProspect in GerProspect.18.vb, numbered as the API's model and client read it.
+#If False Then
     Public Enum EnumExcluirProspect
         Excluido
         ErrorPropostaVenda
         ErrorGrupoRelacionamento
     End Enum
+#End If
 
     ''' <summary>
     ''' A prospect still referenced by a relationship group or a sales proposal is not deleted. The

@@ -154,7 +154,7 @@ Public Class ProspectTests
         Assert.Equal("0", api.Postar("Prospect/ExcluirProspect", "{""num_ppt"":10080}"))
         Assert.Equal(0, CInt(api.Executar("SELECT (SELECT COUNT(*) FROM Prospect WHERE Num_ppt = 10080) + (SELECT COUNT(*) FROM ProspectTel WHERE NumProsp_ptl = 10080) + (SELECT COUNT(*) FROM ProspectDoc WHERE NumPpt_ppd = 10080)")))
 
-        Assert.Equal("2", api.Postar("Prospect/ExcluirProspect", "{""num_ppt"":10081}"))
+        Assert.Equal("1", api.Postar("Prospect/ExcluirProspect", "{""num_ppt"":10081}"))
         Assert.Equal(1, CInt(api.Executar("SELECT COUNT(*) FROM Prospect WHERE Num_ppt = 10081")))
     End Sub
 
@@ -277,7 +277,7 @@ Public Class ProspectTests
         api.Executar("INSERT INTO LocalAtendimentoFila (Num_std, DataCad_std, Descr_std, AtInat_std) VALUES (31740, '2024-05-02', 'Stand 31740', 0)")
         api.Executar("INSERT INTO LocalAtendimentoFilaCorretor (NumStd_sfc, DataCadStd_sfc, CodPes_sfc, Ordem_sfc, Status_sfc, NumPptAtend_sfc, HoraIni_sfc) VALUES (31740, '2024-05-02', 31742, 1, 1, 31741, '2024-05-02 09:00')")
 
-        Assert.Equal("1", api.Postar("Prospect/ExcluirProspect", "{""num_ppt"":31740}"))
+        Assert.Equal("2", api.Postar("Prospect/ExcluirProspect", "{""num_ppt"":31740}"))
         Assert.Equal("0", api.Postar("Prospect/ExcluirProspect", "{""num_ppt"":31741}"))
         Assert.Equal("31740", CStr(api.Executar("SELECT CAST(Num_ppt AS VARCHAR) FROM Prospect WHERE Num_ppt IN (31740, 31741)")))
         Assert.Equal(1, CInt(api.Executar("SELECT COUNT(*) FROM LocalAtendimentoFilaCorretor WHERE CodPes_sfc = 31742 AND NumPptAtend_sfc IS NULL AND HoraIni_sfc IS NULL")))
@@ -443,10 +443,10 @@ Public Class ProspectTests
         Assert.Equal("63301 63302", api.Executar("SELECT CAST(MIN(NumPptDep_Pdep) AS varchar) + ' ' + CAST(MAX(NumPptDep_Pdep) AS varchar) FROM ProspectDependente WHERE NumPpt_Pdep = 63300"))
     End Sub
 
-    ''' <summary>A phone checked against the prospect's own list of two is the prospect's own (1, ProspectAtual) also when it is not the list's last.</summary>
+    ''' <summary>A phone checked against the prospect's own list of two is the prospect's own (2, ProspectAtual) also when it is not the list's last.</summary>
     <Fact>
     Public Sub TelefoneDaListaDoProprioProspectNaoSoOUltimo()
-        Assert.Equal("1", api.Postar("Prospect/ValidarTelefoneProspect", "{""num_prosp"":63400,""d_d_d"":""62"",""telefone"":""36340000"",""cod_pes"":0,""dsprosp_tel_json"":""[{\""ProspectTel\"":[" &
+        Assert.Equal("2", api.Postar("Prospect/ValidarTelefoneProspect", "{""num_prosp"":63400,""d_d_d"":""62"",""telefone"":""36340000"",""cod_pes"":0,""dsprosp_tel_json"":""[{\""ProspectTel\"":[" &
             "{\""DDD_ptl\"":\""System.String\"",\""Fone_ptl\"":\""System.String\"",\""Ramal_ptl\"":\""System.String\"",\""Tipo_ptl\"":\""System.String\""}," &
             "{\""DDD_ptl\"":\""62\"",\""Fone_ptl\"":\""36340000\"",\""Ramal_ptl\"":\""\"",\""Tipo_ptl\"":\""0\""},{\""DDD_ptl\"":\""62\"",\""Fone_ptl\"":\""36340001\"",\""Ramal_ptl\"":\""\"",\""Tipo_ptl\"":\""0\""}]}]""}"))
     End Sub
