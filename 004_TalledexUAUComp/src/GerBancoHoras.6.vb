@@ -20,16 +20,18 @@ Partial Public Class GerBancoHoras
                 End Using
             End If
 
-            ' Only the most recent bank for this union and company is checked, because of TOP 1
-            ' and the descending start date. An earlier bank that still covers mesFolha is never
-            ' returned.
+            ' Only the bank of this union and company started last by mesFolha is checked, because
+            ' of TOP 1 and the descending start date; a bank starting after mesFolha is not in force.
+            Dim parametros As New System.Collections.Specialized.ListDictionary
+            parametros.Add(BancoHoraSindicato.Parameters.DataInicio_bhs, mesFolha)
             sbSql.AppendLine(String.Format("SELECT TOP 1 *
                                 FROM BancoHoraSindicato
                                WHERE CodSind_bhs = {0}
                                  AND CodEmp_bhs = {1}
+                                 AND DataInicio_bhs <= @DataInicio_bhs
                             ORDER BY DataInicio_bhs DESC", codPesSindicato, empresa))
 
-            repBancoHoraSindicato.loadDefaultView(sbSql.ToString)
+            repBancoHoraSindicato.LoadFromSql(sbSql.ToString, parametros)
 
             If repBancoHoraSindicato.DefaultView.EOF Then
                 Return 0
@@ -283,7 +285,7 @@ Partial Public Class GerBancoHoras
 
         Try
             ' True when the bank ends exactly on mesFolha. It is also True when no bank is found,
-            ' or when mesFolha falls outside the latest bank's period.
+            ' or when mesFolha falls outside the period of the bank started last by it.
             Return ObtenhaCodigoBancoDeHorasSindicatoVigente(numCapRH, mesFolha, True) = 0
         Catch ex As Exception
             Throw

@@ -102,4 +102,23 @@ Public Class BancoHorasTests
         Assert.Contains("A quantidade de horas lançadas ultrapassou o limite de horas cadastrado para o banco de horas.", resposta.Content.ReadAsStringAsync().Result)
         Assert.Equal(0, CInt(api.Executar("SELECT COUNT(*) FROM CapRHBancoHoras WHERE NumCapRh_CapRhBH = 55001")))
     End Sub
+
+    ''' <summary>
+    ''' An entry of May 2024 of an employee whose union had a bank from January to June 2024 and has another since July is
+    ''' stored under the bank in force in May, the first one.
+    ''' </summary>
+    <Fact>
+    Public Sub LancamentoNoBancoDoSindicatoVigenteNoMesEAnteriorAoUltimo()
+        api.Permitir("FLMOVBANCOHORA")
+        api.Executar("INSERT INTO Pessoas (Cod_pes, Nome_pes) VALUES (45000, 'BIA DO BANCO')")
+        api.Executar("INSERT INTO EmpRH (Empresa_erh, DataUltMes_erh) VALUES (32751, '2024-04-01')")
+        api.Executar("INSERT INTO CapacitacaoRH (Num_CapRH, CodPes_CapRH, Empresa_CapRH, Obra_CapRH, MatFunc_CapRH, CodPesSind_CapRh, CodSitF_CapRH, DtAdimissao_CapRH) " &
+                     "VALUES (45001, 45000, 32751, 'BH450', '4500', 45002, '0', '2024-01-02')")
+        api.Executar("INSERT INTO BancoHoraSindicato (CodBch_bhs, CodSind_bhs, CodEmp_bhs, DataInicio_bhs, DataTermino_bhs) VALUES (45003, 45002, 32751, '2024-01-01', '2024-06-30'), (45004, 45002, 32751, '2024-07-01', NULL)")
+
+        api.Postar("BancoHoras/LancarBancoHorasFuncionario", "{""ListaBancoHoras"":[{""Empresa"":32751,""Obra"":""BH450"",""Tipo"":0,""Matricula"":4500,""MesFolha"":""01/05/2024""," &
+            """HorasMinutosLanc"":""02:30"",""DataLancamento"":""2024-05-20T08:00:00""}]}")
+
+        Assert.Equal(45003, CInt(api.Executar("SELECT CodBch_bhs FROM BancoHoraSindicato INNER JOIN CapRHBancoHoras ON NumBhs_CapRhBH = Num_bhs WHERE NumCapRh_CapRhBH = 45001")))
+    End Sub
 End Class
