@@ -161,6 +161,16 @@ Public Class AnexoTests
         Assert.Equal("3", api.Postar("Anexo/QuantidadeComentariosPorConstante", "{""constante"":""PESSOAS 16005"",""empresa"":"""",""tipo_comentario"":-1}"))
     End Sub
 
+    ''' <summary>With no kind sent, the comments of the key are listed whatever their kind.</summary>
+    <Fact>
+    Public Sub ComentariosDaChaveSemTipoInformadoSaoTodos()
+        api.Executar("INSERT INTO Comentario (NumDoc_Com, User_Com, DataHora_Com, Tipo_Com, UsrLogin_Com, CodGrupo_Com, Empresa_Com, Comentario_Com, Excluido_Com) VALUES " &
+                     "('PESSOAS 54500', 'ANA', '2024-05-01', 0, '', '', 3, 'A', 0), ('PESSOAS 54500', 'ANA', '2024-05-02', 1, '', '', 3, 'B', 0)")
+
+        Dim lista = JArray.Parse(api.Postar("Anexo/ConsultarComentariosPorConstante", "{""constante"":""PESSOAS 54500"",""empresa"":""3""}"))
+        Assert.Equal({"A", "B"}, lista.Select(Function(c) CStr(c("Comentario"))).OrderBy(Function(c) c))
+    End Sub
+
     ''' <summary>A key is told to exist only when its record is stored in the table its constant is linked to.</summary>
     <Fact>
     Public Sub RegistroDaChaveExisteSoNaTabelaVinculada()

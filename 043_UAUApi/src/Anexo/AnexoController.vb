@@ -220,7 +220,7 @@ Namespace Anexo
             Try
 
                 Dim commons = New Comp.IntegracaoMobileAPI.Commons.CommonsIntegration
-                Dim listaComentarios As List(Of AnexoComentarioDTO) = commons.ListarComentariosPorConstante(request.constante, request.empresa, request.tipo_comentario)
+                Dim listaComentarios As List(Of AnexoComentarioDTO) = commons.ListarComentariosPorConstante(request.constante, request.empresa, If(request.tipo_comentario, -1))
 
                 Return Ok(listaComentarios)
 
@@ -235,7 +235,7 @@ Namespace Anexo
             Try
 
                 Dim commons = New Comp.IntegracaoMobileAPI.Commons.CommonsIntegration
-                Dim listaComentarios As List(Of AnexoComentarioDTO) = commons.ListarComentariosSomenteConstante(request.constante, request.empresa, request.tipo_comentario)
+                Dim listaComentarios As List(Of AnexoComentarioDTO) = commons.ListarComentariosSomenteConstante(request.constante, request.empresa, If(request.tipo_comentario, -1))
 
                 Return Ok(listaComentarios)
 
@@ -249,7 +249,7 @@ Namespace Anexo
             Try
 
                 Dim commons = New Comp.IntegracaoMobileAPI.Commons.CommonsIntegration
-                Dim quantidadeComentarios As Integer = commons.QuantidadeComentariosPorConstante(request.constante, request.empresa, request.tipo_comentario)
+                Dim quantidadeComentarios As Integer = commons.QuantidadeComentariosPorConstante(request.constante, request.empresa, If(request.tipo_comentario, -1))
 
                 Return Ok(quantidadeComentarios)
 
@@ -263,7 +263,7 @@ Namespace Anexo
             Try
 
                 Dim commons = New Comp.IntegracaoMobileAPI.Commons.CommonsIntegration
-                Dim quantidadeComentariosArquivos As Integer = commons.QuantidadeDeComentariosAquivosAnexos(request.constante, request.empresa, request.tipo_comentario)
+                Dim quantidadeComentariosArquivos As Integer = commons.QuantidadeDeComentariosAquivosAnexos(request.constante, request.empresa, If(request.tipo_comentario, -1))
 
                 Return Ok(quantidadeComentariosArquivos)
 
@@ -277,7 +277,7 @@ Namespace Anexo
             Try
 
                 Dim commons = New Comp.IntegracaoMobileAPI.Commons.CommonsIntegration
-                Dim quantidadeComentariosArquivos As Integer = commons.QuantidadeDeComentariosAquivosSomenteConstanteAnexos(request.constComentario, request.constArquivo, request.empresa, request.tipo_comentario)
+                Dim quantidadeComentariosArquivos As Integer = commons.QuantidadeDeComentariosAquivosSomenteConstanteAnexos(request.constComentario, request.constArquivo, request.empresa, If(request.tipo_comentario, -1))
 
                 Return Ok(quantidadeComentariosArquivos)
 
