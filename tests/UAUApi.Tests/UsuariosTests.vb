@@ -302,6 +302,17 @@ Public Class UsuariosTests
         Assert.Equal({"W2043"}, JArray.Parse(api.Postar("Usuarios/ListarEmpresasObrasPorUsuario", "{""Usuario"":""U20040"",""Uf"":""SP"",""Page"":0}")).Select(Function(o) CStr(o("Cod_obr"))))
     End Sub
 
+    ''' <summary>With no state asked, a user's work whose state is not filled in is listed on its page, as on page 0.</summary>
+    <Fact>
+    Public Sub ObraSemUfDoUsuarioListadaSemFiltroDeUf()
+        api.Executar("INSERT INTO Empresas (Codigo_emp, Desc_emp) SELECT 32753, 'Empresa 32753' WHERE NOT EXISTS (SELECT 1 FROM Empresas WHERE Codigo_emp = 32753)")
+        api.Executar("INSERT INTO Obras (Empresa_obr, Cod_obr, Descr_obr, Status_obr) VALUES (32753, 'W5451', 'Sem UF', 0)")
+        api.Executar("INSERT INTO ObrUsr (Usr_uo, Emp_uo, Obr_uo) VALUES ('U54510', 32753, 'W5451')")
+
+        Dim pagina = JObject.Parse(api.Postar("Usuarios/ListarEmpresasObrasPorUsuario", "{""Usuario"":""U54510"",""Page"":1,""PageSize"":10}"))
+        Assert.Equal({"W5451"}, pagina("Lista").Select(Function(o) CStr(o("codigoObra"))))
+    End Sub
+
     ''' <summary>A user's departments and posts: one without a post comes with none (null), one whose department has no row is left out.</summary>
     <Fact>
     Public Sub DepartamentosECargosDoUsuario()

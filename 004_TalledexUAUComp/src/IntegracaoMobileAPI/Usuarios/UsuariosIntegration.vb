@@ -129,7 +129,7 @@ Namespace IntegracaoMobileAPI.Usuarios
                 End If
 
                 sql &= $"
-                            AND ( [Obras].[uf_obr] LIKE '%{Replace(Uf, "'", "''")}%')
+                            AND ( ISNULL([Obras].[uf_obr], '') LIKE '%{Replace(Uf, "'", "''")}%')
                         ) as A 
                         WHERE A.RowN >= 1+@pageSize*@page AND A.RowN <= @pageSize+@pageSize*@page
                        "
