@@ -801,14 +801,14 @@ Public Class GerTipoVencimento
                     ' quantMinutos is the length of a working day. Example: HInicio "08:00" and
                     ' HFim "18:00" give 600. Both settings are read as "HH:mm", since ":00" is
                     ' appended.
-                    quantMinutos = DateDiff(DateInterval.Minute, CDate(Date.Now.ToString("dd/MM/yyyy") & " " & HInicio & ":00"), CDate(Date.Now.ToString("dd/MM/yyyy") & " " & HFim & ":00"))
+                    quantMinutos = DateAndTime.DateDiff(DateInterval.Minute, CDate(Date.Now.ToString("dd/MM/yyyy") & " " & HInicio & ":00"), CDate(Date.Now.ToString("dd/MM/yyyy") & " " & HFim & ":00"))
                     DataInicioExp = Date.Now.ToString("dd/MM/yyyy") & " " & HInicio
                     DataFimExp = Date.Now.ToString("dd/MM/yyyy") & " " & HFim
                     ' These two measures use the current clock, not dataAtual. A positive
                     ' MinutosExpediente means now is before opening; a negative execProrrAnt means
                     ' now is after closing.
-                    MinutosExpediente = DateDiff(DateInterval.Minute, Date.Now, Date.Parse(DataInicioExp))
-                    execProrrAnt = DateDiff(DateInterval.Minute, Date.Now, Date.Parse(DataFimExp))
+                    MinutosExpediente = DateAndTime.DateDiff(DateInterval.Minute, Date.Now, Date.Parse(DataInicioExp))
+                    execProrrAnt = DateAndTime.DateDiff(DateInterval.Minute, Date.Now, Date.Parse(DataFimExp))
                     ' Before opening, the deadline restarts at opening time on a business day, and
                     ' the whole working day becomes available.
                     If MinutosExpediente > 0 Then

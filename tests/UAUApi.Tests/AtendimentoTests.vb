@@ -415,4 +415,21 @@ Public Class AtendimentoTests
             """pendpasso_info"":{""quemrpen_ppwpr"":""gm65"",""qdolpen_ppwpr"":""2026-08-03T08:00:00"",""numpen_ppwpr"":1}}")
         Assert.Equal(1L, CLng(api.Executar("SELECT Status_atd FROM Atendimento WHERE Num_atd = 65000 AND DataFim_atd IS NOT NULL")))
     End Sub
+
+    ''' <summary>
+    ''' With the workflow counted in hours (WWorkflowEmHoras 'Sim', working hours 00:00 to 23:59), a ticket's expected end
+    ''' is its workflow's term of 30 taken as minutes of working time from now, not days.
+    ''' </summary>
+    <Fact>
+    Public Sub PrazoDoWorkflowEmHorasContaMinutosDoExpediente()
+        api.Executar("INSERT INTO WorkFlow (NumVcwf_Wkf, NumWorkflow_wkf, DataCad_wkf, UsrCad_wkf, Prazo_wkf) VALUES (57400, 1, '2026-01-01', 'h3w57', 30)")
+        api.Executar("INSERT INTO ConfigGerais (Item_cfg, Configuracao_cfg, Valor_cfg) VALUES ('ConfGeral', 'WWorkflowEmHoras', 'Sim'), ('ConfGeral', 'WhoraInicio', '00:00'), ('ConfGeral', 'WhoraFim', '23:59')")
+        Try
+            Dim antes = Now
+            Dim prevista = JsonConvert.DeserializeObject(Of Date)(api.Postar("Atendimento/ConsultarDataPrevistaDeTerminoAtendimento", "{""numerovinculo_workflow"":57400,""numero_workflow"":1}"))
+            Assert.InRange(prevista, antes.AddMinutes(30).AddSeconds(-1), antes.AddDays(4))
+        Finally
+            api.Executar("DELETE FROM ConfigGerais WHERE Item_cfg = 'ConfGeral' AND Configuracao_cfg IN ('WWorkflowEmHoras', 'WhoraInicio', 'WhoraFim')")
+        End Try
+    End Sub
 End Class
