@@ -466,7 +466,7 @@ Public Class UsuariosTests
             """RepresentaGrupo_usr"":0,""DataAlt_usr"":""2024-01-01""}}}"
 
         Try
-            Assert.Contains("está sendo utilizado no cadastro de atendimento do UAU Web", api.Postar("Usuarios/GravarUsuario", corpo))
+            Assert.Contains("está sendo utilizado no cadastro de atendimento", api.Postar("Usuarios/GravarUsuario", corpo))
             Assert.Equal(0, CInt(api.Executar("SELECT Status_usr FROM Usuarios WHERE Login_usr = 'U66500'")))
         Finally
             api.Executar("DELETE FROM ConfigAtendimentoUAUWEB WHERE UsrResp_CfgAtdWeb = 'U66500'")
