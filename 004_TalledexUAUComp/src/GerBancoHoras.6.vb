@@ -36,8 +36,7 @@ Partial Public Class GerBancoHoras
             If repBancoHoraSindicato.DefaultView.EOF Then
                 Return 0
             Else
-                ' A null end date means the bank has no end. A mesFolha before its start falls
-                ' through and returns 0.
+                ' A null end date means the bank has no end.
                 If repBancoHoraSindicato.IsColumnNull("DataTermino_bhs") Then
                     If mesFolha >= repBancoHoraSindicato.DataInicio_bhs Then
                         Return repBancoHoraSindicato.DefaultView.Fields.Item("Num_bhs").Value
