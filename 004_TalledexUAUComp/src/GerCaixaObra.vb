@@ -337,11 +337,11 @@ Public Class GerCaixaObra : Implements IDisposable
 
         ComparacaoObjetos.ComparaPropriedadesDosObjetosComListaAIgnorar(oCaixaObraInfo, oCaixaObra.GetInfoData(), New List(Of String)({"Obs_Cx", "NumNfe_Cx"}))
         ' The history rule runs only when the history actually changed. An empty history is
-        ' refused only when the company setting is exactly "SIM". An unset setting reads as "" and
+        ' refused only when the company setting is "SIM", in any letter case. An unset setting reads as "" and
         ' does not require a history.
         If Not oCaixaObraInfo.HistLanc_cx = oCaixaObra.GetInfoData().HistLanc_cx Then
             Dim consultaHistoricoObr As String = New GerConfiguracoesUAU().ConsultaConfigEmpresa(oCaixaObraInfo.Empresa_Cx, "WHistoricoContabil", "")
-            If consultaHistoricoObr = "SIM" Then
+            If consultaHistoricoObr.ToUpper = "SIM" Then
                 If oCaixaObraInfo.HistLanc_cx = "" Then
                     resultado.Sucesso = False
                     resultado.Mensagem = "Para a empresa " & oCaixaObraInfo.Empresa_Cx & ", histórico contábil não pode ser vazio!"

@@ -292,4 +292,21 @@ Public Class CaixaObraTests
         Assert.Empty(grupos("U31940"))
         Assert.Equal({"70 1"}, grupos("ROOT").Select(Function(g) $"{g.Value(Of Double)("valor")} {g("quantidade")}"))
     End Sub
+
+    ''' <summary>With the company's WHistoricoContabil written "Sim", an entry changed to an empty history is refused and keeps its history.</summary>
+    <Fact>
+    Public Sub AlteracaoSemHistoricoComHistoricoObrigatorioEscritoSimERecusada()
+        api.Executar("INSERT INTO Empresas (Codigo_emp, Desc_emp) SELECT 32756, 'Empresa 32756' WHERE NOT EXISTS (SELECT 1 FROM Empresas WHERE Codigo_emp = 32756)")
+        api.Executar("INSERT INTO Obras (Empresa_obr, Cod_obr, Descr_obr) VALUES (32756, 'CX591', 'Obra 59100')")
+        api.Executar("INSERT INTO Pessoas (Cod_pes, Nome_pes) VALUES (59100, 'Fornecedor 59100')")
+        api.Executar("INSERT INTO InsumosGeral (Cod_ins, Descr_ins) VALUES ('CX59100', 'Insumo 59100')")
+        Dim gravar = Function(numero As Integer) JObject.Parse(api.Postar("CaixaObra/GravarLancamentoCaixaObra", "{""CodigoPessoa"":59100,""CodigoEmpresa"":32756,""CodigoObra"":""CX591"",""CodigoInsumo"":""CX59100""," &
+            $"""Usuario"":""ROOT"",""Tipo"":""D"",""Quantidade"":1,""Preco"":40,""DataPagamento"":""2024-03-10"",""NumeroCaixa"":{numero}}}"))("Mensagem").ToString()
+        gravar(0)
+        api.Executar("UPDATE CaixaObra SET HistLanc_cx = 'H59100' WHERE Empresa_Cx = 32756")
+        api.Executar("INSERT INTO ConfigEmpresas (CodEmp_cfg, Tipo_cfg, CodTipo_cfg, Configuracao_cfg, Valor_cfg) VALUES (32756, 0, 0, 'WHistoricoContabil', 'Sim')")
+
+        Assert.Contains("Para a empresa 32756, histórico contábil não pode ser vazio!", gravar(CInt(api.Executar("SELECT Num_Cx FROM CaixaObra WHERE Empresa_Cx = 32756"))))
+        Assert.Equal("H59100", CStr(api.Executar("SELECT HistLanc_cx FROM CaixaObra WHERE Empresa_Cx = 32756")))
+    End Sub
 End Class
