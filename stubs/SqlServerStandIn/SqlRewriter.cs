@@ -179,8 +179,8 @@ namespace SqlServerStandIn
                 var m = tokens[i].Kind == TokenKind.String ? System.Text.RegularExpressions.Regex.Match(tokens[i].Text, @"^(\d{1,2})/(\d{1,2})/(\d{4})(?: (\d{1,2}):(\d\d)(?::(\d\d))?)?$") : null;
                 if (m != null && !m.Success)
                 {
-                    // An ISO date ('2024-12-31', '2024-12-31 08:30:00') is kept in the same stored form, so it compares with dates given as parameters.
-                    var iso = System.Text.RegularExpressions.Regex.Match(tokens[i].Text, @"^(\d{4})-(\d{2})-(\d{2})(?:[ T](\d{1,2}):(\d\d)(?::(\d\d)(?:\.(\d{1,3}))?)?)?$");
+                    // An ISO date ('2024-12-31', '2024-12-31 08:30:00', or year first with slashes, '2024/12/31', as SQL Server also reads it) is kept in the same stored form, so it compares with dates given as parameters.
+                    var iso = System.Text.RegularExpressions.Regex.Match(tokens[i].Text, @"^(\d{4})[-/](\d{2})[-/](\d{2})(?:[ T](\d{1,2}):(\d\d)(?::(\d\d)(?:\.(\d{1,3}))?)?)?$");
                     DateTime d;
                     if (iso.Success && DateTime.TryParseExact(iso.Groups[1].Value + iso.Groups[2].Value + iso.Groups[3].Value, "yyyyMMdd", System.Globalization.CultureInfo.InvariantCulture, System.Globalization.DateTimeStyles.None, out d))
                     {
