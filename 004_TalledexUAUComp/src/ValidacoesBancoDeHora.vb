@@ -1122,15 +1122,15 @@ Imports System.Text
                 ' Ajustar o valor do lançamento para ajustar erro do banco de dados para valores 0.0343 vai apenas para 0.03, ficando faltando 1 minuto no cálculo
                 If Not recCabBancoHoras.EOF Then
                     'Não pode ser zero, quem defini a qtde de horas é o informativo
-                    horasLancadas = recCabBancoHoras.Fields("HorasLancadas").Value
+                    horasLancadas = MetodosGerais.Dbl(recBancoDeHoras.Fields("Qtdelancada").Value)
                 End If
                 ' Rounds the new quantity to six decimals by formatting it and parsing it back.
                 ' For example, 1.23456789 becomes 1.234568, so small fractions of an hour add up
                 ' without losing a minute. Format and CDbl both use the current culture's
                 ' separators, so the round trip depends on them agreeing.
                 qtdeLancamento = CDbl(Format(qtdeLancamento, "###,###,###,###,##0.000000"))
-                ' The total tested is the new entry plus HorasLancadas from the first row returned
-                ' for the bank. When that query is empty, the earlier total counts as 0.
+                ' The total tested is the new entry plus the employee's own hours already entered in
+                ' the month (Qtdelancada of the employee's row). With none, the earlier total counts as 0.
                 qtdeLancamento = qtdeLancamento + horasLancadas
 
 

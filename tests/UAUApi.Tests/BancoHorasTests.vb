@@ -121,4 +121,30 @@ Public Class BancoHorasTests
 
         Assert.Equal(45003, CInt(api.Executar("SELECT CodBch_bhs FROM BancoHoraSindicato INNER JOIN CapRHBancoHoras ON NumBhs_CapRhBH = Num_bhs WHERE NumCapRh_CapRhBH = 45001")))
     End Sub
+
+    ''' <summary>In a bank limited to 02:00, a 01:00 entry of an employee with no hours in the month passes though a colleague already has 01:30 there, and the colleague's own 01:00 more is refused.</summary>
+    <Fact>
+    Public Sub LimiteDoBancoContaSoAsHorasDoProprioFuncionario()
+        api.Permitir("FLMOVBANCOHORA")
+        For Each comando In {
+            "INSERT INTO Empresas (Codigo_emp, Desc_emp) SELECT 32756, 'Empresa 32756' WHERE NOT EXISTS (SELECT 1 FROM Empresas WHERE Codigo_emp = 32756)",
+            "INSERT INTO EmpRH (Empresa_erh, DataUltMes_erh) SELECT 32756, '2024-04-01' WHERE NOT EXISTS (SELECT 1 FROM EmpRH WHERE Empresa_erh = 32756)",
+            "INSERT INTO Obras (Empresa_obr, Cod_obr, Descr_obr, Status_obr) VALUES (32756, 'BH592', 'Torre', 0)",
+            "INSERT INTO Pessoas (Cod_pes, Nome_pes, Tipo_pes) VALUES (59200, 'ANA 59200', 0), (59210, 'BIA 59210', 0)",
+            "INSERT INTO CapacitacaoRH (Num_CapRH, CodPes_CapRH, Empresa_CapRH, Obra_CapRH, MatFunc_CapRH, CodPesSind_CapRh, CodSitF_CapRH, DtAdimissao_CapRH, Funcionario_CapRH, BancoHora_CapRh, HoraTrabSem_CapRh) " &
+                "VALUES (59201, 59200, 32756, 'BH592', '5920', 59202, '0', '2024-01-02', 1, 1, 44), (59211, 59210, 32756, 'BH592', '5921', 59202, '0', '2024-01-02', 1, 1, 44)",
+            "INSERT INTO BancoHoras (Descricao_bch, InicioVigencia_bch, LimiteHora_bch, QtdeLimiteSaldo_bch) VALUES ('BH59200', '2024-01-01', 2, 2)",
+            "INSERT INTO BancoHoraSindicato (CodBch_bhs, CodSind_bhs, CodEmp_bhs, DataInicio_bhs) SELECT Codigo_bch, 59202, 32756, '2024-01-01' FROM BancoHoras WHERE Descricao_bch = 'BH59200'"}
+            api.Executar(comando)
+        Next
+        Dim lancar = Sub(matricula As Integer, horas As String) api.Cliente.PostAsync("api/v1/BancoHoras/LancarBancoHorasFuncionario", New StringContent(
+            $"{{""ListaBancoHoras"":[{{""Empresa"":32756,""Obra"":""BH592"",""Tipo"":0,""Matricula"":{matricula},""MesFolha"":""01/05/2024"",""HorasMinutosLanc"":""{horas}"",""DataLancamento"":""2024-05-20T08:00:00""}}]}}",
+            Text.Encoding.UTF8, "application/json")).Wait()
+
+        lancar(5920, "01:30")
+        lancar(5921, "01:00")
+        lancar(5920, "01:00")
+
+        Assert.Equal("59201 59211", CStr(api.Executar("SELECT GROUP_CONCAT(NumCapRh_CapRhBH, ' ') FROM (SELECT NumCapRh_CapRhBH FROM CapRHBancoHoras WHERE NumCapRh_CapRhBH IN (59201, 59211) ORDER BY 1)")))
+    End Sub
 End Class
