@@ -177,6 +177,147 @@ Public Class ProcessoPagamentoTests
         Assert.Equal(0, CInt(api.Executar("SELECT COUNT(*) FROM AprovEmissao WHERE Empresa_apv = 32766")))
     End Sub
 
+    ''' <summary>
+    ''' The value range suggested to the API's login for value approvals (limits of type 14): the highest limit of a user
+    ''' sharing a department with it that stays below its own highest, then its own highest; a colleague above the login's
+    ''' own, a user of another department and a limit of another type are left out.
+    ''' </summary>
+    <Fact>
+    Public Sub FaixaDeValorSugeridaPelosColegasDoDepartamento()
+        api.Executar("INSERT INTO UsrLot (User_ul, Depto_ul) VALUES ('', '27500'), ('U27500', '27500'), ('U27501', '27500'), ('U27502', '27501')")
+        api.Executar("INSERT INTO Alcada (Empresa_alc, Login_alc, Tipo_alc, Valor_alc) VALUES (27500, '', 14, 900000000000), (27500, 'U27500', 14, 800000000000), " &
+                     "(27500, 'U27501', 14, 950000000000), (27500, 'U27502', 14, 850000000000), (27500, 'U27500', 16, 870000000000)")
+
+        Assert.Equal({800000000000.0, 900000000000.0}, JArray.Parse(api.Postar("ProcessoPagamento/ConsultarFaixaValorUsuario", "{}")).Select(Function(v) CDbl(v)))
+    End Sub
+
+    ''' <summary>Every department is listed, active or not, with its description.</summary>
+    <Fact>
+    Public Sub TodosOsDepartamentosListados()
+        api.Executar("INSERT INTO Departamentos (Cod_cad, Descr_cad, AtInat_Cad) VALUES ('27502', 'Compras 27502', 0), ('27503', 'Antigo 27503', 1)")
+
+        Dim departamentos = CType(JArray.Parse(api.Postar("ProcessoPagamento/ConsultarTodosDepartamentos", "{}"))(0).First, JProperty).Value.Skip(1)
+        Assert.Equal("27502 Compras 27502 0|27503 Antigo 27503 1", String.Join("|", departamentos.Where(Function(l) {"27502", "27503"}.Contains(CStr(l("Cod_cad")))).
+            Select(Function(l) $"{l("Cod_cad")} {l("Descr_cad")} {l("AtInat_Cad")}").OrderBy(Function(t) t)))
+    End Sub
+
+    ''' <summary>The departments of the API's login are listed with their description; a department only another user belongs to is left out.</summary>
+    <Fact>
+    Public Sub DepartamentosDoUsuarioListados()
+        api.Executar("INSERT INTO Departamentos (Cod_cad, Descr_cad) VALUES ('27504', 'Obras 27504'), ('27505', 'Vendas 27505')")
+        api.Executar("INSERT INTO UsrLot (User_ul, Depto_ul) VALUES ('', '27504'), ('U27505', '27505')")
+
+        Dim departamentos = CType(JArray.Parse(api.Postar("ProcessoPagamento/ConsultarDepartamentosUsuario", "{}"))(0).First, JProperty).Value.Skip(1)
+        Assert.Equal("27504 Obras 27504", String.Join("|", departamentos.Where(Function(l) {"27504", "27505"}.Contains(CStr(l("Cod_cad")))).Select(Function(l) $"{l("Cod_cad")} {l("Descr_cad")}")))
+    End Sub
+
+    ''' <summary>
+    ''' The approvals of an installment's emission are listed with who approved, the approver's position and department
+    ''' described (none given: "null"); the approvals of another installment and of another process are left out.
+    ''' </summary>
+    <Fact>
+    Public Sub AprovacoesDaEmissaoDaParcela()
+        api.Executar("INSERT INTO Cargos (Cod_cad, Descr_cad) VALUES ('27506', 'Gerente 27506')")
+        api.Executar("INSERT INTO Departamentos (Cod_cad, Descr_cad) VALUES ('27506', 'Financeiro 27506')")
+        api.Executar("INSERT INTO AprovEmissao (Empresa_apv, NumProc_apv, NumParc_apv, Obra_apv, Quem_apv, DataAprov_apv, CodCargo_apv, CodDep_apv) VALUES " &
+                     "(27506, 1, 1, '27506', 'U27506', '2024-06-10', '27506', '27506'), (27506, 1, 1, '27506', 'U27507', '2024-06-11', NULL, NULL), " &
+                     "(27506, 1, 2, '27506', 'U27508', '2024-06-12', NULL, NULL), (27506, 2, 1, '27506', 'U27509', '2024-06-12', NULL, NULL)")
+
+        Dim aprovacoes = CType(JArray.Parse(api.Postar("ProcessoPagamento/ConsultarAprovacaoEmissao", "{""empresa"":27506,""obra"":""27506"",""numero_processo"":1,""numero_parcela"":1}"))(0).First, JProperty).Value.Skip(1)
+        Assert.Equal("U27506 Gerente 27506 Financeiro 27506 Emissão|U27507 null null Emissão", String.Join("|", aprovacoes.Select(Function(l) $"{l("Quem_apv")} {l("DescrCargo_apv")} {l("DescrDepartamento_apv")} {l("Tipo")}").OrderBy(Function(t) t)))
+    End Sub
+
+    ''' <summary>
+    ''' A process's items are listed with the process number and each item's description: from the contract's item for a
+    ''' contract's service, from the general inputs for an input; an item of another process is left out.
+    ''' </summary>
+    <Fact>
+    Public Sub ItensDoProcessoComDescricao()
+        api.Executar("INSERT INTO Dados_Proc (Empresa_proc, Obra_Proc, Num_Proc, TipoDoc_Proc, Contrato_Proc) VALUES (27508, '27508', 1, 1, 27508), (27508, '27508', 2, 1, 27508)")
+        api.Executar("INSERT INTO ItensContrato (Empresa_itens, Contrato_itens, Item_itens, Serv_itens, Descr_itens, Qtde_itens, Preco_itens) VALUES (27508, 27508, 1, 'S27508', 'Pintura do contrato', 10, 20)")
+        api.Executar("INSERT INTO InsumosGeral (Cod_ins, Descr_ins) VALUES ('I27508', 'Cimento 27508')")
+        api.Executar("INSERT INTO Itens_Proc (Empresa_item, NumProc_Item, ObraProc_Item, CodInsProc_Item, QtdeProc_Item, ValUnitProc_Item, SubTotal_Item, Total_Item) VALUES " &
+                     "(27508, 1, '27508', 'I27508', 4, 25, 100, 100), (27508, 1, '27508', 'S27508', 10, 20, 200, 200), (27508, 2, '27508', 'I27508', 1, 25, 25, 25)")
+
+        Dim itens = CType(JArray.Parse(api.Postar("ProcessoPagamento/ConsultarItensProcessosPagamento", "{""codigo_empresa"":27508,""codigo_obra"":""27508"",""numero_processo"":1,""codigo_contrato"":27508}"))(0).First, JProperty).Value.Skip(1)
+        Assert.Equal("I27508 1 100 Cimento 27508|S27508 1 200 Pintura do contrato", String.Join("|", itens.Select(Function(l) $"{l("CodInsProc_Item")} {l("Num_proc")} {CDbl(l("Total_Item"))} {l("Descricao")}").OrderBy(Function(t) t)))
+    End Sub
+
+    ''' <summary>
+    ''' The installments a user is to approve in one work of a company: open to issue (status 1), not approved yet, in a work
+    ''' the user may reach, each with its value to pay and supplier; an installment not yet open, one the user approved
+    ''' already and those of the company's other works are left out.
+    ''' </summary>
+    <Fact>
+    Public Sub ParcelasAAprovarDaObra()
+        ParcelasAAprovar("U27510", 27510)
+
+        Dim parcelas = CType(JArray.Parse(api.Postar("ProcessoPagamento/ConsultarProcessoEmissaoPagamentoResumidoPorEmpresaObra", "{""login_usuario"":""U27510"",""limit"":10,""where_clausule"":"" 1 = 1""," &
+            """empresa"":27510,""obra"":""27510""}"))(0).First, JProperty).Value.Skip(1)
+        Assert.Equal("1 1 100 Fornecedor 27510", String.Join("|", parcelas.Select(Function(l) $"{l("Num_Proc")} {l("NumParc_Proc")} {CDbl(l("ValPagar"))} {l("NomeFornecedor")}")))
+    End Sub
+
+    ''' <summary>The count and total of the installments a user is to approve, over every work the user may reach.</summary>
+    <Fact>
+    Public Sub ContagemDasParcelasAAprovar()
+        ParcelasAAprovar("U27520", 27520)
+
+        Dim total = CType(JArray.Parse(api.Postar("ProcessoPagamento/ContaProcessoEmissaoPagamentoResumido", "{""login_usuario"":""U27520""}"))(0).First, JProperty).Value(1)
+        Assert.Equal("2 400", $"{total("Quantidade")} {CDbl(total("ValTotProc"))}")
+    End Sub
+
+    ''' <summary>The count and total of the installments a user is to approve, by work, each work with its company and description.</summary>
+    <Fact>
+    Public Sub ContagemDasParcelasAAprovarPorObra()
+        ParcelasAAprovar("U27530", 27530)
+
+        Dim obras = CType(JArray.Parse(api.Postar("ProcessoPagamento/ContaProcessoEmissaoPagamentoPorObra", "{""login_usuario"":""U27530""}"))(0).First, JProperty).Value.Skip(1)
+        Assert.Equal("27530 Empresa 27530 27530 Obra 27530 1 100|27530 Empresa 27530 27531 Obra 27531 1 300",
+                     String.Join("|", obras.Select(Function(l) $"{l("codEmpresa")} {l("descricaoEmpresa")} {l("codObra")} {l("descricaoObra")} {l("quantidade")} {CDbl(l("valor"))}").OrderBy(Function(t) t)))
+    End Sub
+
+    ''' <summary>
+    ''' The approval of an installment already approved is answered as such; that of an installment the user may approve
+    ''' passes with no message and records nothing.
+    ''' </summary>
+    <Fact>
+    Public Sub ValidacaoDaAprovacaoDaParcela()
+        PermitirAprovar("U27540")
+        api.Executar("INSERT INTO Empresas (Codigo_emp, Desc_emp) VALUES (27540, 'Empresa 27540')")
+        api.Executar("INSERT INTO Obras (Empresa_obr, Cod_obr, Descr_obr, Status_obr) VALUES (27540, '27540', 'Obra 27540', 0)")
+        api.Executar("INSERT INTO Dados_Proc (Empresa_proc, Obra_Proc, Num_Proc, TipoDoc_Proc, Contrato_Proc) VALUES (27540, '27540', 1, 1, 0)")
+        api.Executar("INSERT INTO Parc_Proc (Empresa_proc, Obra_Proc, Num_Proc, NumParc_Proc, StatusParc_proc, ValorParc_Proc, AcrescParc_Proc, DescParc_Proc, ConfEmissao_Proc) VALUES " &
+                     "(27540, '27540', 1, 1, 0, 100, 0, 0, 1), (27540, '27540', 1, 2, 0, 100, 0, 0, 0)")
+        api.Executar("INSERT INTO AprovEmissao (Empresa_apv, NumProc_apv, NumParc_apv, Obra_apv, Quem_apv, DataAprov_apv) VALUES (27540, 1, 1, '27540', 'U27541', '2024-06-10')")
+        Dim validar = Function(parcela As Integer) api.Postar("ProcessoPagamento/ValidarAprovacaoProcesso", "{""cod_empresa"":27540,""cod_obra"":""27540"",""numero_processo"":""1""," &
+            $"""numero_parcela"":""{parcela}"",""tipo_processo"":0,""login_usuario"":""U27540"",""aprovar_processo"":1}}")
+
+        Assert.Equal("O processo selecionado já foi aprovado.", validar(1))
+        Assert.Equal("", validar(2))
+        Assert.Equal("1 0", api.Executar("SELECT CAST((SELECT COUNT(*) FROM AprovEmissao WHERE Empresa_apv = 27540) AS VARCHAR) + ' ' + CAST(ConfEmissao_Proc AS VARCHAR) FROM Parc_Proc WHERE Empresa_proc = 27540 AND NumParc_Proc = 2"))
+    End Sub
+
+    ''' <summary>
+    ''' A user's installments in a company: in the works empresa and empresa + 1, which the user may reach, installment 1 of
+    ''' process 1 (90 + 20 - 10) and of process 3 (300) are to approve; installment 2 of process 1 is not open yet, process
+    ''' 2 the user approved already, process 5 (500) is above the user's approval limit (type 16, 350) in the company, and
+    ''' process 4 is of the work empresa + 2, which the user may not reach.
+    ''' </summary>
+    Private Sub ParcelasAAprovar(usuario As String, empresa As Integer)
+        Dim obra = Function(n As Integer) CStr(empresa + n)
+        api.Executar($"INSERT INTO Empresas (Codigo_emp, Desc_emp) VALUES ({empresa}, 'Empresa {empresa}')")
+        api.Executar($"INSERT INTO Obras (Empresa_obr, Cod_obr, Descr_obr, Status_obr) VALUES ({empresa}, '{obra(0)}', 'Obra {obra(0)}', 0), ({empresa}, '{obra(1)}', 'Obra {obra(1)}', 0), ({empresa}, '{obra(2)}', 'Obra {obra(2)}', 0)")
+        api.Executar($"INSERT INTO ObrUsr (Usr_uo, Emp_uo, Obr_uo) VALUES ('{usuario}', {empresa}, '{obra(0)}'), ('{usuario}', {empresa}, '{obra(1)}')")
+        api.Executar($"INSERT INTO Pessoas (Cod_pes, Nome_pes) VALUES ({empresa}, 'Fornecedor {empresa}')")
+        api.Executar($"INSERT INTO Dados_Proc (Empresa_proc, Obra_Proc, Num_Proc, CodForn_Proc, TipoDoc_Proc, Contrato_Proc) VALUES ({empresa}, '{obra(0)}', 1, {empresa}, 1, 0), " &
+                     $"({empresa}, '{obra(0)}', 2, {empresa}, 1, 0), ({empresa}, '{obra(1)}', 3, {empresa}, 1, 0), ({empresa}, '{obra(2)}', 4, {empresa}, 1, 0), ({empresa}, '{obra(1)}', 5, {empresa}, 1, 0)")
+        api.Executar("INSERT INTO Parc_Proc (Empresa_proc, Obra_Proc, Num_Proc, NumParc_Proc, StatusParc_proc, DtPagParc_Proc, ValorParc_Proc, AcrescParc_Proc, DescParc_Proc, ConfEmissao_Proc) VALUES " &
+                     $"({empresa}, '{obra(0)}', 1, 1, 1, '2024-06-10', 90, 20, 10, 0), ({empresa}, '{obra(0)}', 1, 2, 0, '2024-07-10', 100, 0, 0, 0), ({empresa}, '{obra(0)}', 2, 1, 1, '2024-06-10', 200, 0, 0, 0), " &
+                     $"({empresa}, '{obra(1)}', 3, 1, 1, '2024-06-10', 300, 0, 0, 0), ({empresa}, '{obra(2)}', 4, 1, 1, '2024-06-10', 400, 0, 0, 0), ({empresa}, '{obra(1)}', 5, 1, 1, '2024-06-10', 500, 0, 0, 0)")
+        api.Executar($"INSERT INTO Alcada (Empresa_alc, Login_alc, Tipo_alc, Valor_alc) VALUES ({empresa}, '{usuario}', 16, 350)")
+        api.Executar($"INSERT INTO AprovEmissao (Empresa_apv, NumProc_apv, NumParc_apv, Obra_apv, Quem_apv, DataAprov_apv) VALUES ({empresa}, 2, 1, '{obra(0)}', '{usuario}', '2024-06-01')")
+    End Sub
+
     ''' <summary>Gives a user every right in FICHEQUEEMISSAO, the program an approval is checked in for the user it names.</summary>
     Private Sub PermitirAprovar(login As String)
         api.Executar($"INSERT INTO Usuarios (Login_usr, Nome_usr) SELECT '{login}', '{login}' WHERE NOT EXISTS (SELECT 1 FROM Usuarios WHERE Login_usr = '{login}')")
