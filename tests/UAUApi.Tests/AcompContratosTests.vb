@@ -288,4 +288,10 @@ Public Class AcompContratosTests
         Next
         Assert.Equal(3, CInt(api.Executar("SELECT COUNT(*) FROM AcompExecContrato WHERE Empresa_aec = 31880")))
     End Sub
+
+    ''' <summary>The service answers that it is connected.</summary>
+    <Fact>
+    Public Sub ServicoConectado()
+        Assert.Equal("""Conectado""", api.Postar("AcompContratos/WebServiceOK", "{}"))
+    End Sub
 End Class
