@@ -581,4 +581,125 @@ Public Class PessoasTests
         Assert.Contains("Deletado com sucesso!", api.Postar("Pessoas/ExcluirBancoEContaPorChave", "{""codigoPessoa"":72000,""banco"":9972,""agencia"":""0001"",""conta"":""7200-0""}"))
         Assert.Equal(0, CInt(api.Executar("SELECT COUNT(*) FROM PesBanco WHERE Pes_pcb = 72000")))
     End Sub
+
+    ''' <summary>The rows of the first table of the DataSet a route answers, its leading row of column types left out.</summary>
+    Private Function Linhas(rota As String, corpo As String) As IEnumerable(Of JToken)
+        Return CType(JArray.Parse(api.Postar(rota, corpo))(0), JObject).Properties().First().Value.Skip(1)
+    End Function
+
+    ''' <summary>People of one type and status: the inactive company is listed with its code, name and document; an active company and an inactive natural person are left out.</summary>
+    <Fact>
+    Public Sub PessoasPorTipoTrazSoAsDoTipoEStatusPedidos()
+        api.Executar("INSERT INTO Pessoas (Cod_pes, Nome_pes, Tipo_pes, Cpf_pes, AtInat_pes) VALUES (25500, 'Inativa 25500 Ltda', 1, '25500000000100', 1), (25501, 'Ativa 25501 Ltda', 1, '25501000000100', 0), (25502, 'Inativo 25502', 0, '25502000001', 1)")
+
+        Dim pessoas = Linhas("Pessoas/ConsultarPessoasPorTipo", "{""tipo_pessoa"":1,""status"":1}").Where(Function(p) CInt(p("Cod_pes")) >= 25500 AndAlso CInt(p("Cod_pes")) <= 25502)
+        Assert.Equal({"25500 Inativa 25500 Ltda 25500000000100"}, pessoas.Select(Function(p) $"{p("Cod_pes")} {p("Nome_pes")} {p("Cpf_pes")}"))
+    End Sub
+
+    ''' <summary>Professions asked for as active list the active one with its description and leave out the inactive one.</summary>
+    <Fact>
+    Public Sub ProfissoesAtivasDeixamDeForaAInativa()
+        api.Executar("INSERT INTO Profissao (Num_pro, Descr_pro, AtInat_pro) VALUES (25503, 'Ativa 25503', 0), (25504, 'Inativa 25504', 1)")
+
+        Dim profissoes = Linhas("Pessoas/ConsultarProfissoes", "{""status"":0}").Where(Function(p) CInt(p("Num_pro")) >= 25503 AndAlso CInt(p("Num_pro")) <= 25504)
+        Assert.Equal({"25503 Ativa 25503"}, profissoes.Select(Function(p) $"{p("Num_pro")} {p("Descr_pro")}"))
+    End Sub
+
+    ''' <summary>A profession read by its code is answered alone, with its description.</summary>
+    <Fact>
+    Public Sub ProfissaoEConsultadaPelaChave()
+        api.Executar("INSERT INTO Profissao (Num_pro, Descr_pro, AtInat_pro) VALUES (25505, 'Pedreiro 25505', 0), (25506, 'Pintor 25506', 0)")
+
+        Assert.Equal({"25506 Pintor 25506"}, Linhas("Pessoas/ConsultarProfissaoPorChave", "{""codigo_profissao"":25506}").Select(Function(p) $"{p("Num_pro")} {p("Descr_pro")}"))
+    End Sub
+
+    ''' <summary>The company data of a legal person are read by its code: its own row, with its contact, alone.</summary>
+    <Fact>
+    Public Sub DadosDaPessoaJuridicaSaoLidosPeloCodigo()
+        api.Executar("INSERT INTO PesJur (Cod_pj, Contato_pj) VALUES (25507, 'Lia 25507'), (25508, 'Rui 25508')")
+
+        Assert.Equal({"25507 Lia 25507"}, Linhas("Pessoas/ConsultarDadosPessoaJuridicaPorCodigo", "{""codigopessoa_jur"":25507}").Select(Function(p) $"{p("Cod_pj")} {p("Contato_pj")}"))
+    End Sub
+
+    ''' <summary>A person's data are read by its code: its own row, with its name and document, alone.</summary>
+    <Fact>
+    Public Sub DadosDaPessoaSaoLidosPeloCodigo()
+        api.Executar("INSERT INTO Pessoas (Cod_pes, Nome_pes, Tipo_pes, Cpf_pes) VALUES (25509, 'Nina 25509', 0, '25509000001'), (25510, 'Otto 25510', 0, '25510000001')")
+
+        Assert.Equal({"25510 Otto 25510 25510000001"}, Linhas("Pessoas/ConsultarDadosPessoaPorCodigo", "{""codigo_pessoa"":25510}").Select(Function(p) $"{p("Cod_pes")} {p("Nome_pes")} {p("Cpf_pes")}"))
+    End Sub
+
+    ''' <summary>A person is found by its portal login; the person of a login that only starts the same is left out.</summary>
+    <Fact>
+    Public Sub PessoaEAchadaPeloLoginDoPortal()
+        api.Executar("INSERT INTO Pessoas (Cod_pes, Nome_pes, Tipo_pes, Login_pes) VALUES (25511, 'Paula 25511', 0, 'paula25511'), (25512, 'Paula 25512', 0, 'paula255110')")
+
+        Assert.Equal({"25511 Paula 25511"}, Linhas("Pessoas/BuscaPessoaPorLogin", "{""loginportal"":""paula25511""}").Select(Function(p) $"{p("Cod_pes")} {p("Nome_pes")}"))
+    End Sub
+
+    ''' <summary>A person found by portal login comes with its main address (type 0), not its other one.</summary>
+    <Fact>
+    Public Sub PessoaDoLoginDoPortalVemComOEnderecoPrincipal()
+        api.Executar("INSERT INTO Pessoas (Cod_pes, Nome_pes, Tipo_pes, Login_pes) VALUES (25513, 'Rosa 25513', 0, 'rosa25513')")
+        api.Executar("INSERT INTO PesEndereco (CodPes_pend, Tipo_pend, Endereco_pend, Cidade_pend) VALUES (25513, 0, 'Rua Principal 25513', 'Goiania'), (25513, 1, 'Rua Cobranca 25513', 'Anapolis')")
+
+        Assert.Equal({"25513 Rosa 25513 Rua Principal 25513 Goiania"}, Linhas("Pessoas/BuscaPessoaComEnderecoPorLogin", "{""loginportal"":""rosa25513""}").
+            Select(Function(p) $"{p("Cod_pes")} {p("Nome_pes")} {p("Endereco_pend")} {p("Cidade_pend")}"))
+    End Sub
+
+    ''' <summary>The person tied to a system user is found by the user's login, with the login; the other user's person is left out.</summary>
+    <Fact>
+    Public Sub PessoaEAchadaPeloLoginDoUsuario()
+        api.Executar("INSERT INTO Pessoas (Cod_pes, Nome_pes, Tipo_pes) VALUES (25514, 'Saulo 25514', 0), (25515, 'Tania 25515', 0)")
+        api.Executar("INSERT INTO Usuarios (Login_usr, Nome_usr, Status_usr, CodPes_usr) VALUES ('U25514', 'Saulo', 0, 25514), ('U25515', 'Tania', 0, 25515)")
+
+        Assert.Equal({"25514 Saulo 25514 U25514"}, Linhas("Pessoas/BuscaPessoaPorLoginUsuario", "{""login_usuario"":""U25514""}").
+            Select(Function(p) $"{p("Cod_pes")} {p("Nome_pes")} {p("Login_usr")}"))
+    End Sub
+
+    ''' <summary>
+    ''' Active people: an active customer of the quality register and an active person out of it are listed; an active person
+    ''' in the register as neither customer, supplier nor employee and an inactive person are left out.
+    ''' </summary>
+    <Fact>
+    Public Sub PessoasAtivasDeixamDeForaInativasESemPapelNoSGQ()
+        api.Executar("INSERT INTO Pessoas (Cod_pes, Nome_pes, Tipo_pes, AtInat_pes) VALUES (25516, 'Cliente 25516', 0, 0), (25517, 'Sem papel 25517', 0, 0), (25518, 'Inativa 25518', 0, 1), (25519, 'Avulsa 25519', 0, 0)")
+        api.Executar("INSERT INTO PesSGQ (CodPessoas_pes, Emp_pes, Cliente_pes, Fornecedor_pes, Funcionario_Pes) VALUES (25516, 25516, 1, 0, 0), (25517, 25517, 0, 0, 0)")
+
+        Dim pessoas = Linhas("Pessoas/ConsultarPessoasAtivas", "").Select(Function(p) CInt(p("Cod_pes"))).Where(Function(c) c >= 25516 AndAlso c <= 25519)
+        Assert.Equal({25516, 25519}, pessoas.OrderBy(Function(c) c))
+    End Sub
+
+    ''' <summary>People responsible for a prospect are listed once each; a person who is only a prospect's own person is left out.</summary>
+    <Fact>
+    Public Sub PessoasResponsaveisPorProspectSaoListadas()
+        api.Executar("INSERT INTO Pessoas (Cod_pes, Nome_pes, Tipo_pes) VALUES (25520, 'Resp 25520', 0), (25521, 'Prospect 25521', 0)")
+        api.Executar("INSERT INTO Prospect (Num_ppt, Nome_ppt, CodPesRespons_ppt, CodPes_ppt) VALUES (25520, 'Lead 25520', 25520, 25521), (25522, 'Lead 25522', 25520, NULL)")
+
+        Dim pessoas = Linhas("Pessoas/ConsultarPessoasComProspect", "").Where(Function(p) CInt(p("Cod_pes")) >= 25520 AndAlso CInt(p("Cod_pes")) <= 25521)
+        Assert.Equal({"25520 Resp 25520"}, pessoas.Select(Function(p) $"{p("Cod_pes")} {p("Nome_pes")}"))
+    End Sub
+
+    ''' <summary>People who are customers (type 0) of a sale are listed once each; a person only of another type in a sale is left out.</summary>
+    <Fact>
+    Public Sub PessoasComVendaComoClienteSaoListadas()
+        api.Executar("INSERT INTO Pessoas (Cod_pes, Nome_pes, Tipo_pes) VALUES (25523, 'Compradora 25523', 0), (25524, 'Outro 25524', 0)")
+        api.Executar("INSERT INTO VendaClientes (Empresa_cven, Num_CVen, Obra_CVen, Cliente_CVen, Tipo_Cven) VALUES (25523, 1, 'V2552', 25523, 0), (25523, 2, 'V2552', 25523, 0), (25523, 1, 'V2552', 25524, 1)")
+
+        Dim pessoas = Linhas("Pessoas/ConsultarPessoasComVendaAtiva", "").Where(Function(p) CInt(p("Cod_pes")) >= 25523 AndAlso CInt(p("Cod_pes")) <= 25524)
+        Assert.Equal({"25523 Compradora 25523"}, pessoas.Select(Function(p) $"{p("Cod_pes")} {p("Nome_pes")}"))
+    End Sub
+
+    ''' <summary>With addresses limited (WLimitaEndereco Sim), street, complement and number of 41 characters together and a billing district of 19 are each named in the answer; the short city passes.</summary>
+    <Fact>
+    Public Sub EnderecoLimitadoApontaEnderecoEBairroAcimaDoTamanho()
+        api.Executar("INSERT INTO ConfigGerais (Item_cfg, Configuracao_cfg, Valor_cfg) VALUES ('ConfGeral', 'WLimitaEndereco', 'Sim')")
+        Try
+            Dim resposta = JToken.Parse(api.Postar("Pessoas/ValidarEndereco", "{""logradouro"":""Avenida Universitaria 25540 Q1"",""numero_endereco"":""100"",""bairro"":""Setor Universitario"",""cidade"":""Goiania"",""complemento"":""Apto 101""}")).ToString()
+            Assert.Equal("O campo 'Endereço + Complemento + Número' do Endereço de cobrança está com o tamanho acima do permitido: 40 | atual: 41." & vbCr &
+                         "O campo 'Bairro - Endereço de cobrança' está com o tamanho acima do permitido: 15 | atual: 19." & vbCr, resposta)
+        Finally
+            api.Executar("DELETE FROM ConfigGerais WHERE Item_cfg = 'ConfGeral' AND Configuracao_cfg = 'WLimitaEndereco'")
+        End Try
+    End Sub
 End Class
