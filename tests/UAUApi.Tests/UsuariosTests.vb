@@ -489,4 +489,45 @@ Public Class UsuariosTests
         Assert.True(JObject.Parse(api.Postar("Usuarios/GravarUsuario", corpo)).Value(Of Boolean)("Sucesso"))
         Assert.Equal("Ana Lima", api.Executar("SELECT Nome_usr FROM Usuarios WHERE Login_usr = 'U50070' AND CodPes_usr IS NULL"))
     End Sub
+
+    ''' <summary>A user read by its login (as for the root's e-mail) is answered alone, with its e-mail.</summary>
+    <Fact>
+    Public Sub UsuarioEOSeuEmailSaoLidosPeloLogin()
+        api.Executar("INSERT INTO Usuarios (Login_usr, Nome_usr, Status_usr, Email_usr) VALUES ('U25530', 'Raiz 25530', 0, 'raiz25530@exemplo.com.br'), ('U25531', 'Outro 25531', 0, 'outro25531@exemplo.com.br')")
+
+        Dim usuarios = CType(JArray.Parse(api.Postar("Usuarios/ConsultarEmailRoot", "{""login"":""U25530""}"))(0), JObject).Properties().First().Value.Skip(1)
+        Assert.Equal({"U25530 raiz25530@exemplo.com.br"}, usuarios.Select(Function(u) $"{u("Login_usr")} {u("Email_usr")}"))
+    End Sub
+
+    ''' <summary>The companies and works of a user: its work in progress with the company's name; its halted work (Paralizada) and another user's work are left out.</summary>
+    <Fact>
+    Public Sub EmpresasEObrasDoUsuarioDeixamDeForaAObraParalisada()
+        api.Executar("INSERT INTO Empresas (Codigo_emp, Desc_emp) VALUES (25532, 'Empresa 25532')")
+        api.Executar("INSERT INTO Obras (Empresa_obr, Cod_obr, Descr_obr, Status_obr) VALUES (25532, 'V2553', 'Em curso 25532', 0), (25532, 'V2554', 'Parada 25532', 1), (25532, 'V2555', 'Alheia 25532', 0)")
+        api.Executar("INSERT INTO ObrUsr (Usr_uo, Emp_uo, Obr_uo) VALUES ('U25532', 25532, 'V2553'), ('U25532', 25532, 'V2554'), ('U25533', 25532, 'V2555')")
+
+        Dim obras = CType(JArray.Parse(api.Postar("Usuarios/ConsultarEmpresasObrasDoUsuario", "{""usuario"":""U25532""}"))(0), JObject).Properties().First().Value.Skip(1)
+        Assert.Equal({"25532 Empresa 25532 V2553 Em curso 25532"}, obras.Select(Function(o) $"{o("Codigo_emp")} {o("Desc_emp")} {o("Cod_obr")} {o("Descr_obr")}"))
+    End Sub
+
+    ''' <summary>The companies of a user, once each however many of its works it holds, in the order of their names; another user's company is left out.</summary>
+    <Fact>
+    Public Sub EmpresasDoUsuarioVemUmaVezCadaPorNome()
+        api.Executar("INSERT INTO Empresas (Codigo_emp, Desc_emp) VALUES (25534, 'Zeta 25534'), (25535, 'Alfa 25535'), (25536, 'Beta 25536')")
+        api.Executar("INSERT INTO ObrUsr (Usr_uo, Emp_uo, Obr_uo) VALUES ('U25534', 25534, 'V2556'), ('U25534', 25534, 'V2557'), ('U25534', 25535, 'V2558'), ('U25535', 25536, 'V2559')")
+
+        Dim empresas = CType(JArray.Parse(api.Postar("Usuarios/ConsultarEmpresasDoUsuario", "{""usuario"":""U25534""}"))(0), JObject).Properties().First().Value.Skip(1)
+        Assert.Equal({"25535 Alfa 25535", "25534 Zeta 25534"}, empresas.Select(Function(e) $"{e("Codigo_emp")} {e("Desc_emp")}"))
+    End Sub
+
+    ''' <summary>The mobile list of a user's companies and works gives each work's company code and name and the work's code and name, the halted work left out.</summary>
+    <Fact>
+    Public Sub ListaMovelDeEmpresasEObrasDoUsuario()
+        api.Executar("INSERT INTO Empresas (Codigo_emp, Desc_emp) VALUES (25537, 'Empresa 25537')")
+        api.Executar("INSERT INTO Obras (Empresa_obr, Cod_obr, Descr_obr, Status_obr) VALUES (25537, 'V2560', 'Torre 25537', 0), (25537, 'V2561', 'Parada 25537', 1)")
+        api.Executar("INSERT INTO ObrUsr (Usr_uo, Emp_uo, Obr_uo) VALUES ('U25537', 25537, 'V2560'), ('U25537', 25537, 'V2561')")
+
+        Assert.Equal({"25537 Empresa 25537 V2560 Torre 25537"}, JArray.Parse(api.Postar("Usuarios/RetornarEmpresasObrasUsuario", "{""usuario"":""U25537""}")).
+            Select(Function(o) $"{o("Codigo_emp")} {o("Desc_emp")} {o("Cod_obr")} {o("Descr_obr")}"))
+    End Sub
 End Class
