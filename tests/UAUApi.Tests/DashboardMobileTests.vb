@@ -41,4 +41,25 @@ Public Class DashboardMobileTests
 
         Assert.Equal(70D, card.Value(Of Decimal)("Saldo"))
     End Sub
+
+    ''' <summary>
+    ''' The dashboard's cards hold the work's cash card of the supplier asked: its entries and balance, without another
+    ''' supplier's entry in the same work.
+    ''' </summary>
+    <Fact>
+    Public Sub CardsDoDashboardTrazemOCaixaDoFornecedor()
+        api.Executar("INSERT INTO Empresas (Codigo_emp, Desc_emp) SELECT 6600, 'Empresa 6600' WHERE NOT EXISTS (SELECT 1 FROM Empresas WHERE Codigo_emp = 6600)")
+        api.Executar("INSERT INTO Obras (Empresa_obr, Cod_obr, Descr_obr) VALUES (6600, 'DM66', 'Galpao 6600')")
+        api.Executar("INSERT INTO Pessoas (Cod_pes, Nome_pes) VALUES (6600, 'Fornecedor 6600'), (6601, 'Fornecedor 6601')")
+        api.Executar("INSERT INTO InsumosGeral (Cod_ins, Descr_ins) VALUES ('DM6600', 'Cimento 6600')")
+        For Each lancamento In {"6600,""Quantidade"":2,""Preco"":50", "6601,""Quantidade"":1,""Preco"":30"}
+            api.Postar("CaixaObra/GravarLancamentoCaixaObra", "{""CodigoEmpresa"":6600,""CodigoObra"":""DM66"",""CodigoInsumo"":""DM6600"",""Usuario"":""ROOT"",""Tipo"":""C""," &
+                """DataPagamento"":""" & Date.Today.ToString("yyyy-MM-dd") & """,""CodigoPessoa"":" & lancamento & "}")
+        Next
+
+        Dim cards = JObject.Parse(CStr(JToken.Parse(api.Postar("DashboardMobile/BuscarCardsDashboard", "{""Fornecedor"":6600,""Empresa"":6600,""Obra"":""DM66""}"))))
+
+        Assert.Equal(100D, cards("CaixaObra").Value(Of Decimal)("Saldo"))
+        Assert.Equal({50D}, cards("CaixaObra")("UltimosLancamentos").Select(Function(l) l.Value(Of Decimal)("Preco")))
+    End Sub
 End Class
