@@ -29,4 +29,18 @@ Public Class JustificativaPadraoTests
         Assert.Equal({"Motivo 12020 B / 3 - Aprovação de controle físico/financeiro"}, porStatus(1))
         Assert.Equal({"Motivo 12020 A / 1 - Reativação de itens do pedido", "Motivo 12020 B / 3 - Aprovação de controle físico/financeiro"}, porStatus(2))
     End Sub
+
+    ''' <summary>
+    ''' The active standard justifications of a type, as a data set, each with its type's name; an inactive one of the type
+    ''' and an active one of another type are left out.
+    ''' </summary>
+    <Fact>
+    Public Sub JustificativasAtivasDoTipoComONomeDoTipo()
+        api.Executar("INSERT INTO JustificativasPadrao (Descricao_jp, AtivoInativo_jp, Tipo_jp) VALUES ('Pagamento 6610 A', 0, 5), ('Pagamento 6610 B', 1, 5), ('Pagamento 6610 C', 0, 3)")
+
+        Dim linhas = CType(JArray.Parse(api.Postar("JustificativaPadrao/ConsultarJustificativasPadraoPorTipo", "{""tipo"":5}"))(0), JObject).Properties().First().Value.Skip(1)
+
+        Assert.Equal({"Pagamento 6610 A / 5 - Pagamento fat. direto"}, linhas.Where(Function(j) CStr(j("Descricao_jp")).Contains("6610")).
+            Select(Function(j) CStr(j("Descricao_jp")) & " / " & CStr(j("DescTipoJustificativa"))))
+    End Sub
 End Class
