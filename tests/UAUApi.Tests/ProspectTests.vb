@@ -632,4 +632,161 @@ Public Class ProspectTests
 
         Assert.Equal("0", api.Postar("Prospect/ValidarTelefoneProspect", "{""num_prosp"":68011,""d_d_d"":""62"",""telefone"":""36801000"",""cod_pes"":68010,""dsprosp_tel_json"":""" & telefones & """}"))
     End Sub
+
+    ''' <summary>
+    ''' The prospects offered as a prospect's dependents: natural persons (type 0) other than itself, not linked to it either
+    ''' way; a legal person, its dependent and the one that has it as dependent are left out.
+    ''' </summary>
+    <Fact>
+    Public Sub CandidatosADependenteDoProspect()
+        api.Executar("INSERT INTO Prospect (Num_ppt, Nome_ppt, Tipo_ppt, DataCad_ppt, UsrCad_ppt) VALUES (27100, 'Dep2710 A', 0, '2024-05-02', 'ANA'), " &
+            "(27101, 'Dep2710 B', 0, '2024-05-02', 'ANA'), (27102, 'Dep2710 C', 1, '2024-05-02', 'ANA'), (27103, 'Dep2710 D', 0, '2024-05-02', 'ANA'), (27104, 'Dep2710 E', 0, '2024-05-02', 'ANA')")
+        api.Executar("INSERT INTO ProspectDependente (NumPpt_Pdep, NumPptDep_Pdep, NumGPar_Pdep) VALUES (27100, 27103, 3), (27104, 27100, 3)")
+
+        Dim candidatos = CType(JArray.Parse(api.Postar("Prospect/ConsultarDendentesParaProspect", "{""cod_prospect"":27100}"))(0), JObject).Properties().First().Value.Skip(1)
+        Assert.Equal({"27101 Dep2710 B"}, candidatos.Select(Function(p) $"{p("Num_ppt")} {p("Nome_ppt")}").Where(Function(p) p.StartsWith("2710")))
+    End Sub
+
+    ''' <summary>A prospect read by its number together with its own phones, not another prospect's.</summary>
+    <Fact>
+    Public Sub ProspectETelefonesPeloCodigo()
+        api.Executar("INSERT INTO Prospect (Num_ppt, Nome_ppt, Tipo_ppt, DataCad_ppt, UsrCad_ppt) VALUES (27110, 'Tel2711 A', 0, '2024-05-02', 'ANA'), (27111, 'Tel2711 B', 0, '2024-05-02', 'ANA')")
+        api.Executar("INSERT INTO ProspectTel (NumProsp_ptl, Fone_ptl, DDD_ptl, Tipo_ptl, Principal_ptl) VALUES (27110, '32227110', '62', 0, 1), (27110, '32227111', '62', 1, 0), (27111, '32227112', '62', 0, 1)")
+
+        Dim texto = api.Postar("Prospect/ConsultarProspectsTelefonePorCodigo", "{""num_prosp"":27110}")
+        Dim tabelas = JArray.Parse(texto).SelectMany(Function(t) CType(t, JObject).Properties()).ToDictionary(Function(p) p.Name, Function(p) p.Value.Skip(1))
+        Assert.Equal({"Tel2711 A"}, tabelas("Prospect").Select(Function(p) CStr(p("Nome_ppt"))))
+        Assert.Equal({"32227110", "32227111"}, tabelas("ProspectTel").Select(Function(t) CStr(t("Fone_ptl"))).OrderBy(Function(f) f))
+    End Sub
+
+    ''' <summary>
+    ''' Prospects searched by part of the name ("*" taken as "%") leaving out the prospect given (Restrito), and by part of the
+    ''' CPF among the prospects whose number is like the one given (Somente).
+    ''' </summary>
+    <Fact>
+    Public Sub ProspectsPorOpcaoDeNomeEDeCpf()
+        api.Executar("INSERT INTO Prospect (Num_ppt, Nome_ppt, Tipo_ppt, DataCad_ppt, UsrCad_ppt, CPF_ppt) VALUES (27120, 'Opc2712 Ana', 0, '2024-05-02', 'ANA', '27120271200'), " &
+            "(27121, 'Opc2712 Rui', 0, '2024-05-02', 'ANA', '27121271200'), (27122, 'Outro 27122', 0, '2024-05-02', 'ANA', '27122271200')")
+        Dim consultar = Function(opcao As Integer, filtro As String, todos As Integer, codigo As String) CType(JArray.Parse(api.Postar("Prospect/ConsultarProspectPorOpcao",
+            "{""enumopcons_prosp"":" & opcao & ",""conteudo_filtro"":""" & filtro & """,""enumopconstodos_prosp"":" & todos & ",""codigo_prospect"":""" & codigo & """}"))(0), JObject).
+            Properties().First().Value.Skip(1).Select(Function(p) CStr(p("Num_ppt")))
+
+        Assert.Equal({"27121"}, consultar(2, "Opc2712*", 1, "27120"))
+        Assert.Equal({"27121"}, consultar(3, "2712127", 2, "2712%"))
+    End Sub
+
+    ''' <summary>The prospects of a responsible, not another responsible's.</summary>
+    <Fact>
+    Public Sub ProspectsDoResponsavel()
+        api.Executar("INSERT INTO Prospect (Num_ppt, Nome_ppt, Tipo_ppt, DataCad_ppt, UsrCad_ppt, CodPesRespons_ppt) VALUES (27130, 'Resp2713 A', 0, '2024-05-02', 'ANA', 27135), " &
+            "(27131, 'Resp2713 B', 0, '2024-05-02', 'ANA', 27136), (27132, 'Resp2713 C', 0, '2024-05-02', 'ANA', 27135)")
+
+        Dim prospects = CType(JArray.Parse(api.Postar("Prospect/ConsultarProspectPorResponsavel", "{""cod_responsavel"":27135}"))(0), JObject).Properties().First().Value.Skip(1)
+        Assert.Equal({"27130", "27132"}, prospects.Select(Function(p) CStr(p("Num_ppt"))).OrderBy(Function(n) n))
+    End Sub
+
+    ''' <summary>A prospect's e-mail list (separated by ";") is valid when every address is, and not when one lacks its domain's ending.</summary>
+    <Fact>
+    Public Sub EmailDoProspectValidado()
+        Dim valido = Function(email As String) CBool(api.Postar("Prospect/ValidaEmailProspect", "{""email_prospect"":""" & email & """}"))
+        Assert.True(valido("ana.lima@exemplo.com.br; rui_27140@exemplo.com;"))
+        Assert.False(valido("ana.lima@exemplo.com.br;rui@exemplo"))
+    End Sub
+
+    ''' <summary>
+    ''' With CPF/CNPJ repeats refused (WNaoDuplicarCpfCnpj "Sim"), a prospect's CPF held by another prospect is OutroProspect
+    ''' (1), one held by an active person other than the prospect's own is OutraPessoa (2), and the prospect's own or a free
+    ''' one is Nenhum (0).
+    ''' </summary>
+    <Fact>
+    Public Sub CpfDoProspectRepetidoEmOutroProspectOuPessoa()
+        api.Executar("INSERT INTO Prospect (Num_ppt, Nome_ppt, Tipo_ppt, DataCad_ppt, UsrCad_ppt, CPF_ppt) VALUES (27140, 'Cpf2714 A', 0, '2024-05-02', 'ANA', '27140271401')")
+        api.Executar("INSERT INTO Pessoas (Cod_pes, Nome_pes, Tipo_pes, Cpf_pes, AtInat_pes) VALUES (27145, 'Cpf2714 P', 0, '27145271451', 0)")
+        api.Executar("INSERT INTO ConfigGerais (Item_cfg, Configuracao_cfg, Valor_cfg) VALUES ('ConfGeral', 'WNaoDuplicarCpfCnpj', 'Sim')")
+        Try
+            Dim validar = Function(prospect As Integer, cpf As String, pessoa As Integer) api.Postar("Prospect/ValidarCPFCNPJProspect",
+                "{""num_prosp"":" & prospect & ",""cp_f"":""" & cpf & """,""cod_pes"":" & pessoa & "}")
+            Assert.Equal("1", validar(27141, "27140271401", 0))
+            Assert.Equal("0", validar(27140, "27140271401", 0))
+            Assert.Equal("2", validar(27141, "27145271451", 27146))
+            Assert.Equal("0", validar(27141, "27145271451", 27145))
+        Finally
+            api.Executar("DELETE FROM ConfigGerais WHERE Item_cfg = 'ConfGeral' AND Configuracao_cfg = 'WNaoDuplicarCpfCnpj'")
+        End Try
+    End Sub
+
+    ''' <summary>A user's person code: its code when it has one, -1 when it has none, 0 for an unknown login.</summary>
+    <Fact>
+    Public Sub CodigoDaPessoaDoUsuario()
+        api.Executar("INSERT INTO Usuarios (Login_usr, Nome_usr, Status_usr, CodPes_usr) VALUES ('U27150', 'Ana 27150', 0, 27150), ('U27151', 'Rui 27151', 0, NULL)")
+        Dim codigo = Function(login As String) api.Postar("Prospect/RetornarCodPesUsuario", "{""login"":""" & login & """}")
+        Assert.Equal({"27150", "-1", "0"}, {codigo("U27150"), codigo("U27151"), codigo("U27159")})
+    End Sub
+
+    ''' <summary>
+    ''' The products offered for a prospect's interest: active ones with a unit in a work halted or financially ended
+    ''' (status 1 or 3) in a neighbourhood of a city; one whose work has ended physically (2) and an inactive one are left out.
+    ''' </summary>
+    <Fact>
+    Public Sub ProdutosParaInteresseDoProspect()
+        UnidadesDeProduto(27160, "Prd2716 A", 0, "K2716", 1, {27160})
+        UnidadesDeProduto(27161, "Prd2716 B", 0, "K2717", 2, {27160})
+        UnidadesDeProduto(27162, "Prd2716 C", 1, "K2718", 3, {27160})
+
+        Dim produtos = JArray.Parse(api.Postar("Prospect/ConsultarProspectProdutos", ""))(0)("PrdSrv").Skip(1)
+        Assert.Equal({"27160 Prd2716 A"}, produtos.Select(Function(p) $"{p("NumProd_psc")} {p("Descricao_psc")}").Where(Function(p) p.StartsWith("2716")))
+    End Sub
+
+    ''' <summary>The products offered for a prospect's interest with the state, city and neighbourhood of each unit: one line a neighbourhood.</summary>
+    <Fact>
+    Public Sub ProdutosParaInteresseDoProspectComCidadeEBairro()
+        UnidadesDeProduto(27170, "Prd2717 A", 0, "K2719", 3, {27170, 27171})
+
+        Dim produtos = JArray.Parse(api.Postar("Prospect/ConsultarProspectProdutosUf", ""))(0)("PrdSrv").Skip(1)
+        Assert.Equal({"27170 UF1 Cid 27170 27170 Brr 27170 1", "27170 UF1 Cid 27170 27171 Brr 27171 1"},
+            produtos.Where(Function(p) CStr(p("NumProd_psc")) = "27170").Select(Function(p) $"{p("NumProd_psc")} {p("DescUF_cid")} {p("Desc_cid")} {p("Num_brr")} {p("Desc_brr")} {p("TipoContrato_udt")}").OrderBy(Function(p) p))
+    End Sub
+
+    ''' <summary>A product (in company 27160) with one sold unit in each neighbourhood given (of city 27170, UF1), in a work of the status given.</summary>
+    Private Sub UnidadesDeProduto(produto As Integer, descricao As String, inativo As Integer, obra As String, status As Integer, bairros As Integer())
+        api.Executar("INSERT INTO Cidades (Num_cid, Desc_cid, DescUF_cid) SELECT 27170, 'Cid 27170', 'UF1' WHERE NOT EXISTS (SELECT 1 FROM Cidades WHERE Num_cid = 27170)")
+        api.Executar($"INSERT INTO PrdSrv (NumProd_psc, Descricao_psc, AtInat_psc) VALUES ({produto}, '{descricao}', {inativo})")
+        api.Executar($"INSERT INTO Obras (Cod_obr, Empresa_obr, Descr_obr, Status_obr) VALUES ('{obra}', 27160, 'Obra {obra}', {status})")
+        For i = 0 To bairros.Length - 1
+            Dim b = bairros(i)
+            api.Executar($"INSERT INTO Bairro (Num_brr, NumCid_brr, Desc_brr) SELECT {b}, 27170, 'Brr {b}' WHERE NOT EXISTS (SELECT 1 FROM Bairro WHERE Num_brr = {b})")
+            api.Executar($"INSERT INTO LogBairro (NumBrr_logBrr, NumLogr_logBrr) SELECT {b}, {b} WHERE NOT EXISTS (SELECT 1 FROM LogBairro WHERE NumBrr_logBrr = {b} AND NumLogr_logBrr = {b})")
+            api.Executar($"INSERT INTO UnidadePer (Empresa_unid, Prod_unid, NumPer_unid, Obra_unid, Vendido_unid) VALUES (27160, {produto}, {i + 1}, '{obra}', 1)")
+            api.Executar($"INSERT INTO UnidadeDetalhe (Empresa_udt, Prod_udt, NumPer_udt, TipoContrato_udt, NumBrrLogBrr_udt, NumLogrLogBrr_udt) VALUES (27160, {produto}, {i + 1}, 1, {b}, {b})")
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' With a prospect's time without follow-up set (WTempoProspect 30 days), the responsible is taken off, and the open
+    ''' history row closed today naming the pass, from a prospect in no relationship group assigned over 30 days ago (1), one
+    ''' whose group's last follow-up is over 30 days old (2) and one whose group has no follow-up since an assignment over 30
+    ''' days ago (3); one assigned 5 days ago and one followed up 2 days ago keep it.
+    ''' </summary>
+    <Fact>
+    Public Sub ResponsavelRetiradoDosProspectsSemAcompanhamentoNoTempo()
+        Dim recente = Date.Today.AddDays(-5).ToString("yyyy-MM-dd")
+        Dim acompanhado = Date.Today.AddDays(-2).ToString("yyyy-MM-dd")
+        api.Executar("INSERT INTO Prospect (Num_ppt, Nome_ppt, Tipo_ppt, DataCad_ppt, UsrCad_ppt, CodPesRespons_ppt) VALUES (27400, 'Ret2740 A', 0, '2024-01-02', 'ANA', 27401), " &
+            "(27402, 'Ret2740 B', 0, '2024-01-02', 'ANA', 27401), (27403, 'Ret2740 C', 0, '2024-01-02', 'ANA', 27401), (27404, 'Ret2740 D', 0, '2024-01-02', 'ANA', 27401), (27405, 'Ret2740 E', 0, '2024-01-02', 'ANA', 27401)")
+        api.Executar("INSERT INTO ProspectHistoricoRespons (NumProsp_phr, Num_phr, CodPesRespons_phr, DataCad_phr, UsrCad_phr) VALUES (27400, 1, 27401, '2024-01-02', 'ANA'), " &
+            $"(27402, 1, 27401, '{recente}', 'ANA'), (27403, 1, 27401, '2024-01-02', 'ANA'), (27404, 1, 27401, '2024-01-02', 'ANA'), (27405, 1, 27401, '2024-01-02', 'ANA')")
+        api.Executar("INSERT INTO ProspectGrupoRelacionamento (NumProsp_pgr, NumGrlc_pgr, Num_pgr, DataCad_pgr) VALUES (27403, 27400, 1, '2024-01-02'), (27404, 27400, 1, '2024-01-02'), (27405, 27400, 1, '2024-01-02')")
+        api.Executar("INSERT INTO ProspectAcomp (NumProsp_ppa, NumGrlc_ppa, NumPgr_ppa, NumRlc_ppa, Num_ppa, Obs_ppa, DataCad_ppa, DataAcomp_ppa) VALUES " &
+            $"(27403, 27400, 1, 1, 1, 'Ligou', '2024-01-10', '2024-01-10'), (27405, 27400, 1, 1, 1, 'Ligou', '{acompanhado}', '{acompanhado}')")
+        api.Executar("INSERT INTO ConfigGerais (Item_cfg, Configuracao_cfg, Valor_cfg) VALUES ('ConfGeral', 'WTempoProspect', '30')")
+        Try
+            api.Postar("Prospect/GerenciarRetiradaResponsTempo", "{""usr_cad"":""ana""}")
+        Finally
+            api.Executar("DELETE FROM ConfigGerais WHERE Item_cfg = 'ConfGeral' AND Configuracao_cfg = 'WTempoProspect'")
+        End Try
+
+        Dim situacao = Function(prospect As Integer) api.Executar($"SELECT ISNULL(CAST(CodPesRespons_ppt AS VARCHAR), '-') FROM Prospect WHERE Num_ppt = {prospect}") & " " &
+            api.Executar($"SELECT ISNULL(RIGHT(Obs_phr, 3), 'aberto') FROM ProspectHistoricoRespons WHERE NumProsp_phr = {prospect} AND Num_phr = 1 AND (DataFim_phr IS NULL OR DataFim_phr = '{Date.Today:yyyy-MM-dd}')")
+        Assert.Equal({"- (1)", "27401 aberto", "- (2)", "- (3)", "27401 aberto"}, {27400, 27402, 27403, 27404, 27405}.Select(situacao))
+    End Sub
 End Class
