@@ -393,4 +393,12 @@ Public Class AnexoTests
         Assert.False(File.Exists(Path.Combine(pasta, "rosto62010.png")))
         Assert.Equal(0, CInt(api.Executar("SELECT COUNT(*) FROM ArquivoVinculado WHERE Identificador_arq = 'PESSOAS 62010'")))
     End Sub
+
+    ''' <summary>The keys a comment can be given by (GravarComentarioAnexo's Chave), each with its fields and an example, in their order.</summary>
+    <Fact>
+    Public Sub ChavesDeComentarioComSeusCampos()
+        Dim chaves = JArray.Parse(api.Postar("Anexo/ConsultarChavesComentario", ""))
+        Assert.Equal({"Venda", "Contrato", "Pessoas", "Proposta", "Processo", "Medicao", "ItemPedidoServico", "ItemPedidoMaterial", "Cotacao"}, chaves.Select(Function(c) CStr(c("Chave"))))
+        Assert.Equal("Empresa, Contrato, Codigo | 123, 1234, 12", $"{chaves(5)("Campos")} | {chaves(5)("Exemplo")}")
+    End Sub
 End Class
