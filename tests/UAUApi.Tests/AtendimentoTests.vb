@@ -432,4 +432,19 @@ Public Class AtendimentoTests
             api.Executar("DELETE FROM ConfigGerais WHERE Item_cfg = 'ConfGeral' AND Configuracao_cfg IN ('WWorkflowEmHoras', 'WhoraInicio', 'WhoraFim')")
         End Try
     End Sub
+
+    ''' <summary>
+    ''' The notes of a pendency: those of its number, launch time and resolving user, not those of another user, another
+    ''' launch time or another pendency.
+    ''' </summary>
+    <Fact>
+    Public Sub ObservacoesDaPendenciaPelaSuaChave()
+        api.Executar("INSERT INTO PendenciaObs (Num_pdo, QuemRPen_pdo, QdoLPen_pdo, NumPen_pdo, Obs_pdo) VALUES (1, 'U27300', '2024-05-02 10:00:00', 27300, 'Primeira'), " &
+            "(2, 'U27300', '2024-05-02 10:00:00', 27300, 'Segunda'), (1, 'U27301', '2024-05-02 10:00:00', 27300, 'Outro usuario'), " &
+            "(1, 'U27300', '2024-05-03 10:00:00', 27300, 'Outro dia'), (1, 'U27300', '2024-05-02 10:00:00', 27301, 'Outra pendencia')")
+
+        Dim notas = CType(JArray.Parse(api.Postar("Atendimento/ConsultarPendenciaObservacao", "{""numero_pendencia"":27300,""dataquando_lancou"":""2024-05-02T10:00:00"",""usuario_resolve"":""U27300""}"))(0), JObject).
+            Properties().First().Value.Skip(1)
+        Assert.Equal({"1 Primeira", "2 Segunda"}, notas.Select(Function(n) $"{n("Num_pdo")} {n("Obs_pdo")}").OrderBy(Function(n) n))
+    End Sub
 End Class
