@@ -469,6 +469,7 @@ Partial Public Class GerPropostaVenda
                 ' Expected commission is Qtde * Preco * PorcentComissao / 100. For example, 1 *
                 ' 200000 * 5 / 100 = 10000. It accumulates across all items of the proposal.
                 lstpropostaItensLinq.ForEach(Sub(prop) propostaItensValTotalCalculo += (prop.Qtde_pit * prop.PrecoProd_pit * prop.PorcentComissao_pit / 100))
+                lstpropostaItensLinq.ForEach(Sub(prop) propostaItensValTotal += (prop.Qtde_pit * prop.PrecoProd_pit))
 
                 lstPropostaComissaoLinq = lstPropostaComissao.FindAll(Function(comis) comis.NumProp_pcs = propostaVenda.NumProp_pven)
                 'Somar ValComissao_pcs de todos
