@@ -172,9 +172,9 @@ Partial Public Class PropostaController
 
                         ' Only 0 is shown as "0 - Não". Any other value is shown as "1 - Sim".
                         If (lPropostaLogParcOriginais.Fields("CobrarJurosProRata_plp").Value = 0) Then
-                            vlSbComentario.Append("0 - Não".ToString.PadRight(21))
+                            vlSbComentario.Append("0 - Não".ToString.PadRight(21) + "   ")
                         Else
-                            vlSbComentario.Append("1 - Sim".ToString.PadRight(21))
+                            vlSbComentario.Append("1 - Sim".ToString.PadRight(21) + "   ")
                         End If
 
                         If (lPropostaLogParcOriginais.Fields("CobrarJurosProRataPrimeiroMes_plp").Value = 0) Then
@@ -220,9 +220,9 @@ Partial Public Class PropostaController
                         vlSbComentario.Append(String.Format("{0}   ", lPropostaLogParcNovas.Fields("CarenciaAtrasoCorrecao_plp").Value.ToString.PadRight(29)))
 
                         If (lPropostaLogParcNovas.Fields("CobrarJurosProRata_plp").Value = 0) Then
-                            vlSbComentario.Append("0 - Não".ToString.PadRight(21))
+                            vlSbComentario.Append("0 - Não".ToString.PadRight(21) + "   ")
                         Else
-                            vlSbComentario.Append("1 - Sim".ToString.PadRight(21))
+                            vlSbComentario.Append("1 - Sim".ToString.PadRight(21) + "   ")
                         End If
 
                         If (lPropostaLogParcNovas.Fields("CobrarJurosProRataPrimeiroMes_plp").Value = 0) Then
