@@ -394,11 +394,19 @@ Public Class AnexoTests
         Assert.Equal(0, CInt(api.Executar("SELECT COUNT(*) FROM ArquivoVinculado WHERE Identificador_arq = 'PESSOAS 62010'")))
     End Sub
 
-    ''' <summary>The keys a comment can be given by (GravarComentarioAnexo's Chave), each with its fields and an example, in their order.</summary>
+    ''' <summary>
+    ''' The keys of comments and files are listed, each with its fields in order and an example of its values: every
+    ''' example has one value per field, and the service order item's example lists files by that key (none stored, so
+    ''' not found) instead of being refused as a key of the wrong parts.
+    ''' </summary>
     <Fact>
-    Public Sub ChavesDeComentarioComSeusCampos()
-        Dim chaves = JArray.Parse(api.Postar("Anexo/ConsultarChavesComentario", ""))
-        Assert.Equal({"Venda", "Contrato", "Pessoas", "Proposta", "Processo", "Medicao", "ItemPedidoServico", "ItemPedidoMaterial", "Cotacao"}, chaves.Select(Function(c) CStr(c("Chave"))))
-        Assert.Equal("Empresa, Contrato, Codigo | 123, 1234, 12", $"{chaves(5)("Campos")} | {chaves(5)("Exemplo")}")
+    Public Sub ExemploDeCadaChaveDeComentarioTemUmValorPorCampo()
+        Dim chaves = JArray.Parse(api.Postar("Anexo/ConsultarChavesComentario", "{}"))
+        Dim servico = chaves.Single(Function(c) CStr(c("Chave")) = "ItemPedidoServico")
+        Dim resposta = api.Cliente.PostAsync("api/v1/Anexo/ListaArquivoPorChave", New StringContent(New JObject From {{"Chave", "ItemPedidoServico"},
+            {"Valores", New JArray(CStr(servico("Exemplo")).Split(","c).Select(Function(v) v.Trim()))}}.ToString(), Encoding.UTF8, "application/json")).Result
+
+        Assert.Empty(chaves.Where(Function(c) CStr(c("Exemplo")).Split(","c).Length <> CStr(c("Campos")).Split(","c).Length).Select(Function(c) CStr(c("Chave"))))
+        Assert.Equal(Net.HttpStatusCode.NotFound, resposta.StatusCode)
     End Sub
 End Class

@@ -52,7 +52,7 @@ Namespace Anexos
             CHV.Add(New ChaveComentarioAnexo("Proposta", "NumProposta", "43"))
             CHV.Add(New ChaveComentarioAnexo("Processo", "Empresa, Processo, Obra", "123, 1234, A1234"))
             CHV.Add(New ChaveComentarioAnexo("Medicao", "Empresa, Contrato, Codigo", "123, 1234, 12"))
-            CHV.Add(New ChaveComentarioAnexo("ItemPedidoServico", "Empresa, Obra, Pedido, Serviço", "123, A1234, 0001, 123, 1"))
+            CHV.Add(New ChaveComentarioAnexo("ItemPedidoServico", "Empresa, Obra, Pedido, Serviço", "123, A1234, 123, 0001"))
             CHV.Add(New ChaveComentarioAnexo("ItemPedidoMaterial", "Empresa, Obra, Insumo, Pedido, Item", "123, A1234, 0001, 123, 1"))
             CHV.Add(New ChaveComentarioAnexo("Cotacao", "Empresa, Cotacao", "123, 1234"))
 
