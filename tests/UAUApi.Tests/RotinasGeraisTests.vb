@@ -125,4 +125,20 @@ Public Class RotinasGeraisTests
         Assert.Contains("Verifique os parâmetros da requisição.", executar("""codigo"",""31610; DELETE FROM Pessoas WHERE Cod_pes = 31610"""))
         Assert.Equal("Gil 31610", CStr(api.Executar("SELECT Nome_pes FROM Pessoas WHERE Cod_pes = 31610")))
     End Sub
+
+    ''' <summary>
+    ''' A general query whose parameter has a description longer than the 250 characters the parameter's description takes is
+    ''' refused naming that limit, and not saved.
+    ''' </summary>
+    <Fact>
+    Public Sub ConsultaGeralComDescricaoDeParametroLongaRecusadaComOLimite()
+        api.Permitir("GECONSGER")
+        Dim resposta = api.Cliente.PostAsync("api/v1/RotinasGerais/InserirConsultaGeral", New StringContent("{""ClausulaSql"":""SELECT Nome_pes FROM Pessoas WHERE Cod_pes = <codigo>""," &
+            """Descricao"":""Pessoa 4630"",""CodigoPasta"":""01"",""Status"":0,""Parametros"":[{""Parametro"":""codigo"",""Descricao"":""" & New String("d"c, 251) & """," &
+            """Tipo"":3,""Origem"":0,""Restrito"":0,""MultiSelecao"":0,""Valor"":""1""}]}", Text.Encoding.UTF8, "application/json")).Result
+
+        Assert.Equal(Net.HttpStatusCode.BadRequest, resposta.StatusCode)
+        Assert.Contains("A descrição deve possuir no máximo 250 caracteres.", resposta.Content.ReadAsStringAsync().Result)
+        Assert.Equal(0, CInt(api.Executar("SELECT COUNT(*) FROM ConsultaGeral WHERE Descr_cgr = 'Pessoa 4630'")))
+    End Sub
 End Class

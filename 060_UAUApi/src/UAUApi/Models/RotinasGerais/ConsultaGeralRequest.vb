@@ -80,7 +80,7 @@ Namespace UAUApi.Models.RotinasGerais
 
                 RuleFor(Function(x) x.Descricao).Cascade(CascadeMode.StopOnFirstFailure).NotNull().WithMessage("A descrição não pode estar vazia.").NotEmpty().
               WithMessage("A descrição não pode estar em branco.").Length(1, 250).
-              WithMessage("A descrição deve possuir no máximo 130 caracteres.")
+              WithMessage("A descrição deve possuir no máximo 250 caracteres.")
             End Sub
         End Class
     End Class
