@@ -558,4 +558,28 @@ Public Class OrcamentoTests
             .empresa = 32756, .obra = "O5500", .numOrcamento = 55000, .item = "01", .servico = "C55000", .quantidade = 10, .usuario = "API"}}}))
         Assert.Equal(7, CInt(api.Executar("SELECT Prodeq_pla FROM Planilha WHERE Empresa_pla = 32756 AND Serv_pla = 'C55000'")))
     End Sub
+
+    ''' <summary>
+    ''' A heavy-construction service (CivilPes 1) put in a budget: the haul distance (DMT) of its input is kept in the
+    ''' service's DMT sheet under the budget, the service's item, the composition and the input it belongs to.
+    ''' </summary>
+    <Fact>
+    Public Sub ServicoPesadoInseridoGuardaODmtDoInsumoNoItem()
+        api.Permitir("OBORCOBR")
+        For Each comando In {
+            "INSERT INTO Empresas (Codigo_emp, Desc_emp) SELECT 25300, 'Empresa 25300' WHERE NOT EXISTS (SELECT 1 FROM Empresas WHERE Codigo_emp = 25300)",
+            "INSERT INTO Obras (Empresa_obr, Cod_obr, Descr_obr, Status_obr) VALUES (25300, 'O2530', 'Estrada', 0)",
+            "INSERT INTO Orcamento (Empresa_orc, Obra_orc, Cod_orc, Desc_orc) VALUES (25300, 'O2530', 1, 'Estrada')",
+            "INSERT INTO Composicoes (Cod_comp, Descr_comp, Unid_comp, Prod_comp, Custo_comp, CivilPes_comp, AtInat_comp) VALUES ('C25300', 'Aterro', 'm3', 1, 'D', 1, 0)",
+            "INSERT INTO InsumosGeral (Cod_ins, Descr_ins, Unid_ins, Preco_ins, Tipo_ins, Encargo_ins, AtInat_ins) VALUES ('I25300', 'Areia', 'm3', 40, 3, 0, 0)",
+            "INSERT INTO UnidInsumoGeral (CodIns_UnIns, CodUn_UnIns, Padrao_UnIns) VALUES ('I25300', 'm3', 1)",
+            "INSERT INTO CompInsGeral (Comp_cins, Ins_cins, Coef_cins, Tins_cins, DMT_cins) VALUES ('C25300', 'I25300', 1.2, 0, 15)"}
+            api.Executar(comando)
+        Next
+
+        api.Postar("Orcamento/InserirServicoOrcamento", JsonConvert.SerializeObject(New With {.ServicosOrcamento = {New With {
+            .empresa = 25300, .obra = "O2530", .numOrcamento = 1, .item = "03", .servico = "C25300", .quantidade = 10, .usuario = "API"}}}))
+        Assert.Equal(15, CInt(api.Executar("SELECT DMT_PlaCIo FROM PlanilhaCInsOrca WHERE Empresa_PlaCIo = 25300 AND Obra_PlaCIo = 'O2530' AND NumOrca_PlaCIo = 1 " &
+            "AND Item_PlaCIo = '03' AND Comp_PlaCIo = 'C25300' AND Ins_PlaCIo = 'I25300'")))
+    End Sub
 End Class

@@ -1163,7 +1163,7 @@ Public Class Orcamento
 
         Try
             ' This queues one PlanilhaCInsOrca row per queued CInsOrca row with DMT above zero and
-            ' CivilPes_cio = 1. Only the DMT value is set on the reused info object.
+            ' CivilPes_cio = 1, under the budget, the service's item and the row's composition and input.
             planilhaCInsOrca = New PlanilhaCInsOrca
             Dim info As New PlanilhaCInsOrcaInfo
 
@@ -1172,6 +1172,12 @@ Public Class Orcamento
 
             If cInsOrca.RowCount <> 0 Then
                 For Each row As DataRow In cInsOrca.GetDataSet.Tables(0).Rows
+                    info.Empresa_PlaCIo = Empresa
+                    info.Obra_PlaCIo = Obra
+                    info.NumOrca_PlaCIo = NumeroOrcamento
+                    info.Item_PlaCIo = Item
+                    info.Comp_PlaCIo = row.Item("Comp_cio")
+                    info.Ins_PlaCIo = row.Item("Ins_cio")
                     info.DMT_PlaCIo = row.Item("DMT_cio")
                     planilhaCInsOrca.AddNew(info)
                 Next
