@@ -620,7 +620,7 @@ Imports Talledex.UAU.Repositorio
             Dim comp As New Composicoes
 
             strSql.Append(" Select * From Composicoes As c ")
-            strSql.Append("  WHERE c.Descr_comp Like '%" & Replace(descricao, "'", "''") & "%'")
+            strSql.Append("  WHERE c.Descr_comp Like '%" & Replace(Replace(descricao, "'", "''"), " ", "%") & "%'")
 
             comp.loadDefaultView(strSql.ToString)
 

@@ -131,6 +131,18 @@ Public Class ComposicoesTests
         Assert.Equal({"C23021", "C23023"}, composicoes.Select(Function(c) CStr(c("Cod_comp"))).OrderBy(Function(c) c))
     End Sub
 
+    ''' <summary>
+    ''' A description of several words is searched word by word, in order, anything between them ('viga 6701' finds
+    ''' 'Viga de concreto 6701'), as the route's remarks give it; a description holding only one of the words is left out.
+    ''' </summary>
+    <Fact>
+    Public Sub ComposicoesPorVariasPalavrasDaDescricao()
+        InserirComposicoes("'C6701', 'Viga de concreto 6701'", "'C6702', 'Viga 6702 de concreto'")
+
+        Dim composicoes = Newtonsoft.Json.Linq.JArray.Parse(api.Postar("Composicoes/ConsultarComposicoesPorDescricao", "{""descricao"":""viga 6701""}")).Skip(1)
+        Assert.Equal({"C6701"}, composicoes.Select(Function(c) CStr(c("Cod_comp"))))
+    End Sub
+
     ''' <summary>Every composition stored comes back.</summary>
     <Fact>
     Public Sub TodasAsComposicoes()
