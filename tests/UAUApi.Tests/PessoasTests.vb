@@ -702,4 +702,16 @@ Public Class PessoasTests
             api.Executar("DELETE FROM ConfigGerais WHERE Item_cfg = 'ConfGeral' AND Configuracao_cfg = 'WLimitaEndereco'")
         End Try
     End Sub
+
+    ''' <summary>
+    ''' A quick search whose text begins with the "+" that separates its terms ("+quintal6701") searches the term it holds, as
+    ''' one ending with the "+" does: the empty term adds nothing, and the person whose name holds the term is found.
+    ''' </summary>
+    <Fact>
+    Public Sub BuscaRapidaComTermoVazioNoInicio()
+        api.Executar("INSERT INTO Pessoas (Cod_pes, Nome_pes, Tipo_pes) VALUES (6701, 'Ana Quintal6701', 0), (6702, 'Bia Outra6702', 0)")
+
+        Dim linhas = JArray.Parse(api.Postar("Pessoas/BuscaRapidaPes", "{""valor"": ""+quintal6701""}"))(0)("Table").Skip(1)
+        Assert.Equal({"6701"}, linhas.Select(Function(l) CStr(l("Cod_pes"))))
+    End Sub
 End Class

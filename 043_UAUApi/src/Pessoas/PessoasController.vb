@@ -174,7 +174,7 @@ Namespace Pessoas
                 Dim oParameters() As SqlClient.SqlParameter
 
                 ' Each "+" separates a search term. For example, "ana+sp" gives {"ana", "sp"}.
-                aValores = request.valor.Split("+")
+                aValores = request.valor.Split({"+"c}, StringSplitOptions.RemoveEmptyEntries)
 
                 ' The Tipo_pend = 0 test sits in the ON clause so people with no main address
                 ' still come back with null address columns. Moved to WHERE, it would drop them.
