@@ -789,4 +789,17 @@ Public Class ProspectTests
             api.Executar($"SELECT ISNULL(RIGHT(Obs_phr, 3), 'aberto') FROM ProspectHistoricoRespons WHERE NumProsp_phr = {prospect} AND Num_phr = 1 AND (DataFim_phr IS NULL OR DataFim_phr = '{Date.Today:yyyy-MM-dd}')")
         Assert.Equal({"- (1)", "27401 aberto", "- (2)", "- (3)", "27401 aberto"}, {27400, 27402, 27403, 27404, 27405}.Select(situacao))
     End Sub
+
+    ''' <summary>
+    ''' The prospects searched by a part of the CPF/CNPJ take the user's * as the wildcard, as the search by name does: "6703*11"
+    ''' finds the prospect whose CPF holds 6703 and, after it, 11; another prospect's CPF is left out.
+    ''' </summary>
+    <Fact>
+    Public Sub ProspectsPorParteDoCpfComAsterisco()
+        api.Executar("INSERT INTO Prospect (Num_ppt, Nome_ppt, Tipo_ppt, DataCad_ppt, UsrCad_ppt, CPF_ppt) VALUES " &
+                     "(6703, 'Prospect 6703', 0, '2024-05-02', 'ANA', '67030000011'), (6704, 'Prospect 6704', 0, '2024-05-02', 'ANA', '67040000011')")
+
+        Dim prospects = JArray.Parse(api.Postar("Prospect/ConsultarProspectPorOpcao", "{""enumopcons_prosp"":3,""conteudo_filtro"":""6703*11"",""enumopconstodos_prosp"":0,""codigo_prospect"":""-99""}"))(0)("Prospect").Skip(1)
+        Assert.Equal({"6703"}, prospects.Select(Function(p) CStr(p("Num_ppt"))))
+    End Sub
 End Class

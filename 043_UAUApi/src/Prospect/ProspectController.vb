@@ -109,7 +109,7 @@ Namespace Prospect
                 Dim prosp As New Repositorio.Prospect
 
                 Select Case request.enumopcons_prosp
-                    Case EnumOpcaoConsProsp.NomeProspect, EnumOpcaoConsProsp.CodProspect
+                    Case EnumOpcaoConsProsp.NomeProspect, EnumOpcaoConsProsp.CPFProspect
                         request.conteudo_filtro = Utilitarios.SubstituirAsteriscoPorPorcento(request.conteudo_filtro)
                 End Select
 
