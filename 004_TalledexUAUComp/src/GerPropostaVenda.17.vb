@@ -25,7 +25,7 @@ Partial Public Class GerPropostaVenda
 
                 .AppendLine("SELECT PropostaParcela.Tipo_pPar AS Tipo_Prc, PropostaParcela.CodIdx_ppar AS IdxReaj_Prc,")
                 .AppendLine("PropostaParcela.Valor_ppar AS Valor_Prc, 0.0 AS ValDescontoCusta_Prc, 0.0 AS ValDescontoImposto_prc,")
-                .AppendLine("PropostaParcela.TotParcGrupo_ppar As TotParc_Prc, 0.0 AS ValorTaxaBol_Prc,")
+                .AppendLine("PropostaParcela.TotParc_ppar As TotParc_Prc, 0.0 AS ValorTaxaBol_Prc,")
                 .AppendLine("PropostaParcela.jurosParc_ppar AS JurosParc_Prc, PropostaParcela.PorcSegJuros_ppar AS PorcSegJuros_prc,")
                 .AppendLine("PropostaParcela.AmortParc_ppar AS AmortParc_Prc, PropostaParcela.CarenciaAtraso_ppar AS CarenciaAtraso_prc,")
                 .AppendLine("PropostaParcela.GrupoIdx_ppar AS GrupoIdx_Prc, PropostaParcela.Data_ppar AS Data_Prc,")
