@@ -343,7 +343,7 @@ Imports Talledex.UAU.Repositorio.MetodosGerais
 
     ''' <summary>
     ''' The client code is sought in three places with the same key: the sale, the received sale,
-    ''' and the responsible person of a sale proposal's prospect. UNION drops duplicate codes. The
+    ''' and the person of a sale proposal's prospect, its client. UNION drops duplicate codes. The
     ''' result column takes the name cliente_ven from the first SELECT, which is why the field is
     ''' read under that name.
     ''' </summary>
@@ -368,7 +368,7 @@ Imports Talledex.UAU.Repositorio.MetodosGerais
             sql &= "AND   obra_vrec = '" & obraSql & "'" & vbNewLine
             sql &= "AND   num_vrec = " & vendaSql & vbNewLine
             sql &= "UNION " & vbNewLine
-            sql &= "SELECT  CodPesRespons_ppt As Cliente_ven " & vbNewLine
+            sql &= "SELECT  CodPes_ppt As Cliente_ven " & vbNewLine
             sql &= "From PropostaVenda " & vbNewLine
             sql &= "INNER Join prospect " & vbNewLine
             sql &= " On  prospect.Num_ppt = PropostaVenda.NumPptCliente_pven " & vbNewLine

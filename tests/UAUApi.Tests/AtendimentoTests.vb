@@ -447,4 +447,23 @@ Public Class AtendimentoTests
             Properties().First().Value.Skip(1)
         Assert.Equal({"1 Primeira", "2 Segunda"}, notas.Select(Function(n) $"{n("Num_pdo")} {n("Obs_pdo")}").OrderBy(Function(n) n))
     End Sub
+
+    ''' <summary>An automatic ticket for a proposal's number (no sale has it): GravarAtendimentoAutomatico opens it for the proposal's client, the person of its prospect, not for the broker responsible for that prospect.</summary>
+    <Fact>
+    Public Sub AtendimentoAutomaticoDaPropostaEDoCliente()
+        api.Executar("INSERT INTO Pessoas (Cod_pes, Nome_pes) VALUES (25311, 'Cliente 25311'), (25312, 'Corretor 25312')")
+        api.Executar("INSERT INTO Prospect (Num_ppt, CodPes_ppt, CodPesRespons_ppt) VALUES (25311, 25311, 25312)")
+        api.Executar("INSERT INTO PropostaVenda (NumProp_pven, Empresa_pven, Obra_pven, NumPptCliente_pven) VALUES (25311, 25311, 'A2531', 25311)")
+        api.Executar("INSERT INTO Usuarios (Login_usr, Nome_usr, RepresentaGrupo_usr, RepresentaDepartamento_usr) VALUES ('auto2531', 'Automatico 25311', 0, 0)")
+        api.Executar("INSERT INTO CategoriasDeComentario (Codigo_cger, Desc_cger, NumVcwf_CGer) VALUES ('AT25311', 'Proposta 25311', 25311)")
+        api.Executar("INSERT INTO VinculoCategoriaWorkFlow (Num_vcwf, Tipo_vcwf) VALUES (25311, 0)")
+        api.Executar("INSERT INTO WorkFlow (NumVcwf_Wkf, NumWorkflow_wkf, DataCad_wkf, UsrCad_wkf, Prazo_wkf) VALUES (25311, 1, '2026-01-01', 'auto2531', 1)")
+        api.Executar("INSERT INTO PassoWorkflow (NumVcwf_pwf, NumWorkflow_pwf, NumPasso_pwf, UsrResp_pwf, Obs_pwf, ComEmail_pwf, TempoTermino_pwf, UsrCad_pwf, DataCad_pwf, Decisao_pwf, VisivelUAUweb_pwf, MultiplaResposta_pwf) " &
+            "VALUES (25311, 1, 1, 'auto2531', 'Conferir', 0, 1, 'auto2531', '2026-01-01', 0, 0, 0)")
+        api.Executar("INSERT INTO PassoWorkFlowSeq (NumPasso_pwfs, NumWorkflow_pwfs, NumVcwf_pwfs, Num_pwfs, NumSeq_pwfs, Caminho_pwfs) VALUES (1, 1, 25311, 1, NULL, 0)")
+        api.Executar("INSERT INTO ConfigAtendimentoAutomatico (NumAcao_caa, CodigoCger_caa, NumCcm_caa, GerarAtdEncerrado_caa, DescrAtd_caa, UsrResp_caa) VALUES (25311, 'AT25311', 25311, 0, 'Proposta 25311', 'auto2531')")
+
+        api.Postar("Atendimento/GravarAtendimentoAutomatico", "{""empresa"":""25311"",""obra"":""A2531"",""numero_venda"":""25311"",""acao_atendimento"":25311,""comentario"":""Proposta 25311""}")
+        Assert.Equal(25311, CInt(api.Executar("SELECT CodPes_atd FROM Atendimento WHERE CodCateg_atd = 'AT25311' AND Empresa_atd = 25311 AND Obra_atd = 'A2531'")))
+    End Sub
 End Class
