@@ -73,7 +73,7 @@ Namespace UAUApi.Models.RotinasGerais
             Inherits AbstractValidator(Of Parametros)
 
             Public Sub New()
-                ' Same cascade order as above, with a limit of 130 characters.
+                ' Same cascade order as above, with limits of 130 characters (parameter) and 250 (description).
                 RuleFor(Function(x) x.Parametro).Cascade(CascadeMode.StopOnFirstFailure).NotNull().WithMessage("O parâmetro não pode estar vazio.").NotEmpty().
             WithMessage("O parâmetro não pode estar em branco.").Length(1, 130).
             WithMessage("O parâmetro deve possuir no máximo 130 caracteres.")
