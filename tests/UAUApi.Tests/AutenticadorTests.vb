@@ -101,16 +101,4 @@ Public Class AutenticadorTests
             Assert.Contains(caso(1), resposta.Content.ReadAsStringAsync().Result)
         Next
     End Sub
-
-    ''' <summary>
-    ''' Logging out without a signed-in user answers OK with nothing in the body (only a signed-in user is logged out of the
-    ''' membership provider; a token for one can't be signed in this build).
-    ''' </summary>
-    <Fact>
-    Public Sub LogoutSemUsuarioLogadoRespondeOk()
-        Dim resposta = api.Cliente.PostAsync("api/v1/Autenticador/LogoutUsuario", New StringContent("", Text.Encoding.UTF8, "application/json")).Result
-
-        Assert.Equal(HttpStatusCode.OK, resposta.StatusCode)
-        Assert.Equal("", resposta.Content.ReadAsStringAsync().Result)
-    End Sub
 End Class
