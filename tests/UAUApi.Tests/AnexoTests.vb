@@ -406,6 +406,7 @@ Public Class AnexoTests
         Dim resposta = api.Cliente.PostAsync("api/v1/Anexo/ListaArquivoPorChave", New StringContent(New JObject From {{"Chave", "ItemPedidoServico"},
             {"Valores", New JArray(CStr(servico("Exemplo")).Split(","c).Select(Function(v) v.Trim()))}}.ToString(), Encoding.UTF8, "application/json")).Result
 
+        Assert.Equal({"Venda", "Contrato", "Pessoas", "Proposta", "Processo", "Medicao", "ItemPedidoServico", "ItemPedidoMaterial", "Cotacao"}, chaves.Select(Function(c) CStr(c("Chave"))))
         Assert.Empty(chaves.Where(Function(c) CStr(c("Exemplo")).Split(","c).Length <> CStr(c("Campos")).Split(","c).Length).Select(Function(c) CStr(c("Chave"))))
         Assert.Equal(Net.HttpStatusCode.NotFound, resposta.StatusCode)
     End Sub
