@@ -644,14 +644,12 @@ Public Class GerMovFunc
         Try
             With sqlMovFunc
                 .AppendLine("SELECT Coalesce(SUM(Qtde_MovFObra),0) AS Qtde, Coalesce(SUM(Valor_MovFObra),0) AS Valor, ")
-                .AppendLine(" CodProvDesc_MovF, MesMov_MovF, ISNULL(SemanaMov_MovFObra,0) AS SemanaMov_MovFObra, TipoMov_MovF")
+                .AppendLine(" CodProvDesc_MovF, MesMov_MovF, MAX(ISNULL(SemanaMov_MovFObra,0)) AS SemanaMov_MovFObra, TipoMov_MovF")
                 .AppendLine(" FROM MovFunc")
                 .AppendLine(" LEFT JOIN MovFuncObra ON MovFunc.NumCapRH_MovF = MovFuncObra.NumCapRH_MovFObra AND MovFunc.Num_MovF = MovFuncObra.NumMovFunc_MovFObra")
                 .AppendLine($" WHERE NumCapRH_MovF = {numCapRH}")
                 .AppendLine($" AND Num_MovF = {numMov}")
-                ' The grouping includes the site rows' week. Site rows with different weeks
-                ' yield several rows, and only the first one is read.
-                .AppendLine("  GROUP BY CodProvDesc_MovF, MesMov_MovF, SemanaMov_MovFObra, TipoMov_MovF")
+                .AppendLine("  GROUP BY CodProvDesc_MovF, MesMov_MovF, TipoMov_MovF")
             End With
 
             With repMovFunc
