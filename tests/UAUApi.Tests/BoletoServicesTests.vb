@@ -297,6 +297,20 @@ Public Class BoletoServicesTests
     End Sub
 
     ''' <summary>
+    ''' A proposal slip's status read from its confirmed copy: a slip sent to the bank (occurrence 0) gets the same text
+    ''' as a sale's slip.
+    ''' </summary>
+    <Fact>
+    Public Sub StatusDoBoletoConfirmadoDeProposta()
+        api.Executar("INSERT INTO BoletoConfirmado (SeuNum_Bol, Banco_Bol, DataGera_Bol) VALUES (25320, 25320, '2024-01-05')")
+        api.Executar("INSERT INTO PropostaRecebAutoConfirmado (SeuNum_rea, Banco_rea, NumBol_rea, NumProp_rea, NumParcPpar_rea, TipoPpar_rea, NumParcGerPpar_rea, Status_rea, OcorrenciaExclusao_rea) " &
+                     "SELECT 25320, 25320, Num_Bol, 25320, 1, 'P', 1, 0, 0 FROM BoletoConfirmado WHERE SeuNum_Bol = 25320 AND Banco_Bol = 25320")
+
+        Dim status = JObject.Parse(api.Postar("BoletoServices/ConsultarStatusBoleto", "{""codigoBanco"":25320,""seuNumero"":25320}"))
+        Assert.Equal("0 Normal 0 Emitido para banco", $"{status("status")} {status("descricaoStatus")} {status("ocorrencia")} {status("descricaoOcorrencia")}")
+    End Sub
+
+    ''' <summary>
     ''' A bar code made from bank, due date, value and free field, its due factor counted again from 1000 after 2025-02-22;
     ''' a slip already kept answers its kept bar code, and one not found is answered as such.
     ''' </summary>

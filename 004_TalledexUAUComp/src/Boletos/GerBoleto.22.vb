@@ -203,7 +203,7 @@ Partial Public Class GerBoleto
                 .Append("    End     As DescStatusBol,")
                 .Append(" PropostaRecebAutoConfirmado.OcorrenciaExclusao_rea,")
                 .Append("    Case PropostaRecebAutoConfirmado.OcorrenciaExclusao_rea")
-                .Append("        WHEN 0 THEN 'Emitido par banco'")
+                .Append("        WHEN 0 THEN 'Emitido para banco'")
                 .Append("        WHEN 1 THEN 'Recebimento eletrônico'")
                 .Append("        WHEN 2 THEN 'Assistente recebimento'")
                 .Append("        WHEN 3 THEN 'Manutenção de venda'")
