@@ -410,4 +410,31 @@ Public Class AnexoTests
         Assert.Empty(chaves.Where(Function(c) CStr(c("Exemplo")).Split(","c).Length <> CStr(c("Campos")).Split(","c).Length).Select(Function(c) CStr(c("Chave"))))
         Assert.Equal(Net.HttpStatusCode.NotFound, resposta.StatusCode)
     End Sub
+
+    ''' <summary>
+    ''' A sale's comment is written and its files are listed with the values in the order the list of keys gives for
+    ''' "Venda" (company, site, sale), both under the sale's key "VENDAS {sale}-{site}"; the same values in the order
+    ''' company, sale, site find no file and write no comment.
+    ''' </summary>
+    <Fact>
+    Public Sub ComentarioEArquivosDaVendaPelaOrdemDaListaDeChaves()
+        api.Executar("INSERT INTO Usuarios (Login_usr, Nome_usr) VALUES ('U4901', 'Iara')")
+        api.Executar("INSERT INTO Vendas (Empresa_ven, Obra_Ven, Num_Ven) VALUES (4901, 'A4901', 4902)")
+        api.Executar("INSERT INTO ArquivoVinculado (Identificador_arq, Empresa_arq, Caminho_arq, Origem_arq) VALUES ('VENDAS 4902-A4901', 4901, '\v4902.txt', 1)")
+        Dim campos = CStr(JArray.Parse(api.Postar("Anexo/ConsultarChavesComentario", "{}")).Single(Function(c) CStr(c("Chave")) = "Venda")("Campos"))
+        Dim listar = Function(valores As String) api.Cliente.PostAsync("api/v1/Anexo/ListaArquivoPorChave", New StringContent("{""Chave"":""Venda"",""Valores"":[" & valores & "]}", Encoding.UTF8, "application/json")).Result
+        Dim comentar = Function(valores As String) api.Cliente.PostAsync("api/v1/Anexo/GravarComentarioAnexo", New StringContent(
+            "{""Chave"":""venda"",""Campos"":""" & valores & """,""Usuario"":""U4901"",""Comentario"":""Entrega"",""TipoComentario"":""0""}", Encoding.UTF8, "application/json")).Result
+
+        Assert.Equal("empresa, obra, venda", campos.ToLower())
+        Dim resposta = listar("""4901"",""A4901"",""4902""")
+        Assert.Equal(Net.HttpStatusCode.OK, resposta.StatusCode)
+        Dim lista = JObject.Parse(resposta.Content.ReadAsStringAsync().Result)
+        Assert.Equal("Vendas 4902-A4901", CStr(lista("Chave")))
+        Assert.Single(lista("Arquivos"))
+        Assert.Equal(Net.HttpStatusCode.NotFound, listar("""4901"",""4902"",""A4901""").StatusCode)
+        Assert.Equal(Net.HttpStatusCode.OK, comentar("4901, A4901, 4902").StatusCode)
+        Assert.Equal(Net.HttpStatusCode.BadRequest, comentar("4901, 4902, A4901").StatusCode)
+        Assert.Equal("1", api.Executar("SELECT COUNT(*) FROM Comentario WHERE NumDoc_Com = 'VENDAS 4902-A4901'"))
+    End Sub
 End Class
