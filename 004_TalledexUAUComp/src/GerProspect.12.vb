@@ -73,10 +73,10 @@ Partial Public Class GerProspect
             ' "00987654321". Stored numbers longer than 11 never match.
             classe.Query.AddWhereParemeter(WhereParameter.Conj.AND_, "REPLICATE ( '0', 11 - LEN(Fone_ptl)) + Fone_ptl", SqlDbType.VarChar, WhereParameter.Operand.IGUAL, Fone_ptl)
             classe.Query.Load()
+            ' The person lookup runs even when a prospect row was already found; the person Pes_Tel
+            ' is left out of it.
             Dim pessoas As Pessoas = classgerPessoas.ConsultarPessoasPorTelefone(Fone_ptl, DDD_ptl, blnValidaPesPros)
             pessoas.Filter = "Cod_pes <> " & Pes_Tel
-            ' Or evaluates both sides, so the person lookup runs even when a prospect row was
-            ' already found; the person Pes_Tel is left out of it.
             If classe.RowCount > 0 Or pessoas.RowCount > 0 Then
                 Return True
             Else
