@@ -332,7 +332,7 @@ Partial Public Class GerAcompExecContrato
             ' The spread runs only for a new entry (Cod_aec = 0) whose quantity exceeds what is
             ' still free on its own item. A saved entry keeps its quantity even when that quantity
             ' is over the limit.
-            If (CDec(qtdAcompUnitEquip) > (CDec(qtdItemCont) - CDec(qtdAcompanhadaItensCont + (qtdeTotalAcompEquip - qtdAcompUnitEquip)))) And acomp.Cod_aec = 0 Then
+            If (CDec(qtdAcompUnitEquip) > (CDec(qtdItemCont) - CDec(qtdAcompanhadaItensCont))) And acomp.Cod_aec = 0 Then
 
                 ' Caps this entry at the item's free quantity and carries the excess on. Example:
                 ' item quantity 100, already tracked 70, entry 50: the entry becomes 30 and 20 is

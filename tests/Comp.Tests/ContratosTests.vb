@@ -55,4 +55,32 @@ Public Class ContratosTests
             Assert.Equal({60, 61}, aprovados.Rows.Cast(Of DataRow)().Select(Function(r) CInt(r("Cod_cont"))))
         End Using
     End Sub
+
+    ''' <summary>
+    ''' A list of follow-ups of one service saved together (GravarListaDeAcompanhamentoDeExecucaoDeContrato, which 043
+    ''' AcompContratos/GravarAcompanhamentoContrato calls with a one-entry list) keeps each entry that fits in its item:
+    ''' item 1 of 100 has 40 followed up, and 30 on item 1 with 20 on item 2 are stored as sent.
+    ''' </summary>
+    <Fact>
+    Public Sub AcompanhamentoQueCabeNoItemNaoEhEspalhadoPelosOutrosItensDoServico()
+        _banco.Executar("INSERT INTO Empresas (Codigo_emp, Desc_emp) VALUES (16200, 'Empresa 16200')")
+        _banco.Executar("INSERT INTO Obras (Empresa_obr, Cod_obr, Descr_obr) VALUES (16200, 'H2A', 'Torre 16200')")
+        _banco.Executar("INSERT INTO Contratos (Empresa_cont, Cod_cont, Obra_cont, DtInicio_cont, DtFim_cont, Situacao_cont, Status_cont) VALUES (16200, 16200, 'H2A', '2024-01-01', '2099-12-31', 0, 1)")
+        _banco.Executar("INSERT INTO ItensContrato (Empresa_itens, Contrato_itens, Item_itens, Serv_itens, Qtde_itens, Preco_itens) VALUES (16200, 16200, 1, 'S162', 100, 10), (16200, 16200, 2, 'S162', 100, 10)")
+        _banco.Executar("INSERT INTO AcompExecContrato (Empresa_aec, Contrato_aec, Cod_aec, Item_aec, Serv_aec, Sequencia_aec, CodItem_aec, Status_aec, Qtde_aec, Porc_aec) VALUES (16200, 16200, 99, 1, 'S162', '', '', 0, 40, 40)")
+        Dim lista As New Talledex.UAU.Comp.AcompContrato.Acompanhamentos
+        For Each entrada In {(1S, 30.0), (2S, 20.0)}
+            lista.AdicionarAcompanhamento(New Talledex.UAU.Comp.AcompContrato.Acompanhamento With {
+                .QtdeAcomp_aec = entrada.Item2, .TipoTotalizacao_aec = 1, .Empresa_aec = 16200, .Contrato_aec = 16200, .Item_aec = entrada.Item1,
+                .Serv_aec = "S162", .Sequencia_aec = "", .CodItem_aec = "", .Porc_aec = 50, .DtInicio_aec = #3/1/2024#, .DtFim_aec = #3/1/2024#, .Status_aec = 0})
+        Next
+        Dim casas As New Talledex.UAU.Comp.CasaDecimal With {.Qtde = 2, .Preco = 2, .Total = 2}
+        Using acompanhamentos As New Talledex.UAU.Comp.GerAcompExecContrato
+            Dim validade = acompanhamentos.GravarListaDeAcompanhamentoDeExecucaoDeContrato(lista, casas, casas, "H2A", #3/1/2024#, False, 16200, "ROOT",
+                New Talledex.UAU.Comp.AcompContrato.AcompanhamentosServicosUnidades(), Nothing, False, True)
+            Assert.True(validade.AcompValido, validade.MensValidacao)
+        End Using
+        Dim gravados = Talledex.UAU.Comp.MetodosGerais.RetornaDataSet("SELECT Item_aec, Qtde_aec FROM AcompExecContrato WHERE Empresa_aec = 16200 AND Contrato_aec = 16200 AND Cod_aec <> 99 ORDER BY Item_aec, Qtde_aec", Nothing, CommandType.Text).Tables(0).Rows.Cast(Of DataRow)()
+        Assert.Equal({"1 30", "2 20"}, gravados.Select(Function(r) $"{r("Item_aec")} {CDbl(r("Qtde_aec"))}"))
+    End Sub
 End Class
