@@ -542,7 +542,7 @@ namespace Talledex.UAU.Dal.ContratosVendas.Services.SqlServer
             return strData;
         }
 
-        public bool ConsultaVendaComDataCadastroMaior(short empresa, string obra, int numVenda, string strDtCadVen)
+        public bool ConsultaVendaComDataCadastroMaior(short empresa, string obra, int numVenda, long produto, long codPerson, string strDtCadVen)
         {
             // Looks for other sales of the same product and unit that were registered after the
             // given date, excluding those with status 1 or 4. The method returns true when at
@@ -585,7 +585,7 @@ namespace Talledex.UAU.Dal.ContratosVendas.Services.SqlServer
                                 AND ItensRecebidas.Produto_Itr = @Produto 
                                 AND ItensRecebidas.CodPerson_Itr = @CodPerson";
 
-            return UAUConnection.Query<string>(query, new { Empresa = empresa, Obra = obra, NumVenda = numVenda, StrDtCadVen = strDtCadVen }, UAUTransaction).FirstOrDefault() != null;
+            return UAUConnection.Query<string>(query, new { Empresa = empresa, Obra = obra, NumVenda = numVenda, Produto = produto, CodPerson = codPerson, StrDtCadVen = strDtCadVen }, UAUTransaction).FirstOrDefault() != null;
         }
 
         public IEnumerable<IUnidadePer> ConsultarItensVendaItensRecebidas(short empresa, string obra, int numVenda)

@@ -164,8 +164,10 @@ namespace Talledex.UAU.Dal.Contracts.Services
         /// <param name="empresa">Empresa da obra</param>
         /// <param name="obra">Nome da Obra</param>
         /// <param name="numVenda">Número de identificação da venda</param>
+        /// <param name="produto">Produto da unidade</param>
+        /// <param name="codPerson">Número da unidade (personalização) no produto</param>
         /// <param name="strDtCadVen">Data de cadastro da venda</param>
-        bool ConsultaVendaComDataCadastroMaior(short empresa, string obra, int numVenda, string strDtCadVen);
+        bool ConsultaVendaComDataCadastroMaior(short empresa, string obra, int numVenda, long produto, long codPerson, string strDtCadVen);
 
         /// <summary>
         /// Consulta os Itens da Venda e os Itens que fizeram parte na Athualização Monetária em vendas recebidas

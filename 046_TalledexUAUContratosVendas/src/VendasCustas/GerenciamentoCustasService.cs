@@ -727,7 +727,7 @@ namespace Talledex.UAU.ContratosVendas.VendasCustas
                     // The sale's registration date, read as text, is the cut-off for finding a
                     // later sale of the same unit.
                     string dataCadastroVenda = generalService.RetornaDataVenda(1, empresa, obra, numVenda);
-                    return generalService.ConsultaVendaComDataCadastroMaior(empresa, obra, numVenda, dataCadastroVenda);
+                    return generalService.ConsultaVendaComDataCadastroMaior(empresa, obra, numVenda, produto, codPerson, dataCadastroVenda);
                 }
             }
             catch (Exception exc)
