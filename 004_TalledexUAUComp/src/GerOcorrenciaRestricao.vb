@@ -70,6 +70,8 @@ Public Class GerOcorrenciaRestricao
             sb.Append(", AtInat_ocr = " & infoOcorrenciaRestricao.AtInat_ocr)
             sb.Append(" WHERE Num_ocr = " & infoOcorrenciaRestricao.Num_ocr)
 
+            reposOcorrenciaRestricao.ExecuteSql(sb.ToString())
+
         Catch ex As Exception
             Throw ex
         Finally

@@ -1,5 +1,6 @@
 ' Customer service (043 Atendimento) on the stand-in: the attendance a 004 manager reads and returns from inside
-' its Using block, and the pendencies of a workflow link with the answers of each step (004 GerPendencia).
+' its Using block, the pendencies of a workflow link with the answers of each step (004 GerPendencia), and the
+' occurrence restrictions the automatic update keeps (004 GerOcorrenciaRestricao).
 <Collection("Banco")>
 Public Class AtendimentoTests
     Private ReadOnly _banco As BancoFixture
@@ -32,5 +33,21 @@ Public Class AtendimentoTests
         ' As the route Atendimento/ConsultarPendenciasPorNumeroVinculo calls it.
         Dim pendencias = Talledex.UAU.Comp.MetodosGerais.RetornaDataTable(New Talledex.UAU.Comp.GerPendencia().ConsultarPendencias(70, Nothing, Date.MinValue, 0))
         Assert.Equal({"1 P1   Aprovar | Corrigir", "2 P2 "}, pendencias.Rows.Cast(Of DataRow)().Select(Function(r) $"{r("NumPasso_pwfp")} {r("Desc_pen")} {r("Reposta")}"))
+    End Sub
+
+    ''' <summary>
+    ''' Changing an occurrence restriction (004 GerOcorrenciaRestricao.AlterarOcorrenciaRestricao, as the automatic update
+    ''' calls it for a restriction it already has): the row gets the new description, type and status.
+    ''' </summary>
+    <Fact>
+    Public Sub RestricaoDeOcorrenciaAlteradaGuardaOsNovosDados()
+        ' No route of the API reaches this method; only the automatic update of 004 calls it.
+        _banco.Executar("INSERT INTO OcorrenciaRestricao (Num_ocr, Descr_ocr, RecDesp_ocr, DataCad_ocr, AtInat_ocr) VALUES (18100, 'Antiga', 'R', '2024-01-01', 0)")
+        Dim info As New Talledex.UAU.Repositorio.OcorrenciaRestricaoInfo With {.Num_ocr = 18100, .Descr_ocr = "Nova", .RecDesp_ocr = "D", .AtInat_ocr = 1}
+
+        Call New Talledex.UAU.Comp.GerOcorrenciaRestricao().AlterarOcorrenciaRestricao(info)
+
+        Dim ocorrencia = New Talledex.UAU.Comp.GerOcorrenciaRestricao().ConsultarOcorrenciaRestricao(18100)
+        Assert.Equal("Nova D 1", $"{ocorrencia.Descr_ocr} {ocorrencia.RecDesp_ocr} {ocorrencia.AtInat_ocr}")
     End Sub
 End Class
