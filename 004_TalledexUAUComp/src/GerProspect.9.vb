@@ -66,15 +66,15 @@ Partial Public Class GerProspect
                         Dim rpProsp_Acomp As New ProspectAcomp
                         Dim rpProsp_Acomp2 As New ProspectAcomp
                         ' Same "date|date" format as DtCadastro. The first date feeds the Between
-                        ' condition and the second a separate GreaterThan condition, and both are
-                        ' added to the prospect query.
+                        ' condition and the second a separate "<=" condition, and both are added to
+                        ' the prospect query.
                         Dim arrayDataAGora As New ArrayList(valorPesquisar.Split(CChar("|")))
                         Dim dtAcomp As New ArrayList(arrayDataAGora(0).ToString.Replace("'", "").Trim().Split(CChar("/")))
                         rpProsp_Acomp.Where.DataAcomp_ppa.Operator = WhereParameter.Operand.Between
                         rpProsp_Acomp.Where.DataAcomp_ppa.Value = "'" & dtAcomp(1) & "/" & dtAcomp(0) & "/" & dtAcomp(2) & "'"
                         rpProsp_Acomp.Where.DataAcomp_ppa.UseParameter = False
                         Dim dtAcomp2 As New ArrayList(arrayDataAGora(1).ToString.Replace("'", "").Trim().Split(CChar("/")))
-                        rpProsp_Acomp2.Where.DataAcomp_ppa.Operator = WhereParameter.Operand.GreaterThan
+                        rpProsp_Acomp2.Where.DataAcomp_ppa.Operator = WhereParameter.Operand.LessThanOrEqual
                         rpProsp_Acomp2.Where.DataAcomp_ppa.Value = "'" & dtAcomp2(1) & "/" & dtAcomp2(0) & "/" & dtAcomp2(2) & "'"
                         rpProsp_Acomp2.Where.DataAcomp_ppa.UseParameter = False
                         rpProspect.Query.AddWhereParemeter(rpProsp_Acomp.Where.DataAcomp_ppa)

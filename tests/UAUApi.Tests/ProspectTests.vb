@@ -471,6 +471,18 @@ Public Class ProspectTests
         Assert.Equal("1: 45601", $"{pagina("totalRegistros")}: {String.Join(",", pagina("prospects").Select(Function(p) CStr(p("Num_ppt"))))}")
     End Sub
 
+    ''' <summary>The prospect search by last follow-up ("dd/mm/yyyy|dd/mm/yyyy") lists the prospects whose last follow-up falls in that span, not those followed up before or after it.</summary>
+    <Fact>
+    Public Sub BuscaDeProspectsPorDataDoUltimoAcompanhamento()
+        api.Executar("INSERT INTO Prospect (Num_ppt, Nome_ppt, Tipo_ppt, DataCad_ppt, UsrCad_ppt) VALUES (13201, 'Ac132 A', 0, '1932-01-05', 'ANA'), (13202, 'Ac132 B', 0, '1932-01-05', 'ANA'), (13203, 'Ac132 C', 0, '1932-01-05', 'ANA')")
+        api.Executar("INSERT INTO ProspectAcomp (NumProsp_ppa, NumGrlc_ppa, NumPgr_ppa, NumRlc_ppa, Num_ppa, Obs_ppa, DataCad_ppa, DataAcomp_ppa) VALUES " &
+                     "(13201, 13201, 1, 1, 1, 'Ligou', '1932-03-10', '1932-03-10'), (13202, 13202, 1, 1, 1, 'Ligou', '1932-05-20', '1932-05-20'), (13203, 13203, 1, 1, 1, 'Ligou', '1932-02-01', '1932-02-01')")
+
+        Dim pagina = JObject.Parse(api.Postar("Prospect/ConsultarProspectsComFiltroEPaginacao", "{""enumop_visao"": 2, ""enumbuscar_por"": 4, ""valor_pesquisar"": ""01/03/1932|31/03/1932"", " &
+                                              """qtd_registros"": 10, ""num_pagina"": 1, ""order_by"": ""Num_ppt ASC"", ""todos_prospect"": true}"))
+        Assert.Equal("1: 13201", $"{pagina("totalRegistros")}: {String.Join(",", pagina("prospects").Select(Function(p) CStr(p("Num_ppt"))))}")
+    End Sub
+
     ''' <summary>A prospect's interest sent with an unregistered product before a registered one is refused, naming the unregistered product.</summary>
     <Fact>
     Public Sub InteresseComProdutoNaoCadastradoAntesDeOutroRecusado()
