@@ -519,8 +519,8 @@ Partial Public Class GerAnexo
             sql.Append(SQLLocal)
 
             ' Desc_pent is matched on its prefix up to the first ")". The key has the shape
-            ' "(#usr1# #<QdoL>#-7)", with QdoL formatted as in the statements above.
-            SQLLocal = "(#" & quemRSql & "# #" & Format(objPendencia.DefaultView.Fields("QdoL_pen").Value, "yyyy-MM-dd HH:mm:ss") + "#-" & objPendencia.DefaultView.Fields("Num_pen").Value & ")"
+            ' "(#usr1# #<QdoL>#-7)", with QdoL month first, as GerPendencia writes the notice.
+            SQLLocal = "(#" & quemRSql & "# #" & Format(objPendencia.DefaultView.Fields("QdoL_pen").Value, "MM/dd/yyyy HH:mm:ss") + "#-" & objPendencia.DefaultView.Fields("Num_pen").Value & ")"
             SQLLocal = "DELETE FROM PendenTemp WHERE (((SUBSTRING(Desc_pent, 1, CHARINDEX(')', Desc_pent, 0))) = '" & SQLLocal & "'));"
             sql.Append(SQLLocal)
 

@@ -158,6 +158,18 @@ Public Class ProspectTests
         Assert.Equal(1, CInt(api.Executar("SELECT COUNT(*) FROM Prospect WHERE Num_ppt = 10081")))
     End Sub
 
+    ''' <summary>A deleted prospect's pendency goes with it, and so does the pendency's notice to its responsible (PendenTemp), found by the key "(#login# #launch time#-number)" the notice is written with.</summary>
+    <Fact>
+    Public Sub ProspectExcluidoLevaAPendenciaESeuAviso()
+        api.Executar("INSERT INTO Prospect (Num_ppt, Nome_ppt, Tipo_ppt, DataCad_ppt, UsrCad_ppt) VALUES (13210, 'Ema Lins', 0, '2024-05-02', 'ANA')")
+        api.Executar("INSERT INTO Pendencia (QuemR_Pen, QdoL_pen, Num_pen, Desc_pen, QuemL_pen, DtPrev_pen, Status_pen, ComEmail_pen, NumDoc_pen, Empresa_pen) " &
+                     "VALUES ('U13210', '2024-05-02 10:20:30', 13210, 'Ligar 13210', 'ANA', '2024-05-10', 0, 0, 'PROSPECT 13210', 0)")
+        api.Executar("INSERT INTO PendenTemp (Cont_Pent, QuemR_pent, Desc_pent, Status_pent) VALUES (13210, 'U13210', '(#U13210# #05/02/2024 10:20:30#-13210)Remetente : ANA', 1)")
+
+        Assert.Equal("0", api.Postar("Prospect/ExcluirProspect", "{""num_ppt"":13210}"))
+        Assert.Equal("0 0", CStr(api.Executar("SELECT CAST((SELECT COUNT(*) FROM Pendencia WHERE NumDoc_pen = 'PROSPECT 13210') AS VARCHAR) + ' ' + CAST((SELECT COUNT(*) FROM PendenTemp WHERE QuemR_pent = 'U13210') AS VARCHAR)")))
+    End Sub
+
     ''' <summary>
     ''' A prospect read by code with its phones, the person it became (-1 for one that became none), and whether another
     ''' prospect already has an e-mail (the prospect itself not counting).
