@@ -826,4 +826,55 @@ Public Class ProspectTests
         Dim prospects = JArray.Parse(api.Postar("Prospect/ConsultarProspectPorOpcao", "{""enumopcons_prosp"":3,""conteudo_filtro"":""6703*11"",""enumopconstodos_prosp"":0,""codigo_prospect"":""-99""}"))(0)("Prospect").Skip(1)
         Assert.Equal({"6703"}, prospects.Select(Function(p) CStr(p("Num_ppt"))))
     End Sub
+
+    ''' <summary>
+    ''' A relationship group saved for a prospect (GerenciarGravacaoGrupoRelacionamentoDoProspect, number 0: a new one) gets number 1 and one open
+    ''' relationship for each relationship of its group type, planned that many days ahead; ConsultarGrupoDeRelacionamentoDoProspect reads it with the
+    ''' group's name, ConsultarGrupoDeRelacionamentoSemEmpresaObra lists it among those in progress. Saved again with an end date, it is listed
+    ''' among the closed ones and ConsultarAgrupRelacionamentoDoProspectSemDataFim finds none of its relationships left open.
+    ''' </summary>
+    <Fact>
+    Public Sub GrupoDeRelacionamentoGravadoEDepoisEncerrado()
+        api.Executar("INSERT INTO GrupoRelacionamento (Num_grlc, Descr_grlc) VALUES (24300, 'Compra 24300')")
+        api.Executar("INSERT INTO Relacionamento (Num_rlc, Descr_rlc, Tempo_rlc) VALUES (24300, 'Visita 24300', 5), (24301, 'Proposta 24301', 10)")
+        api.Executar("INSERT INTO AgrupRelacionamento (NumGrlc_agr, NumRlc_agr) VALUES (24300, 24300), (24300, 24301)")
+        Dim gravar = Function(numero As Integer, fim As String) api.Postar("Prospect/GerenciarGravacaoGrupoRelacionamentoDoProspect",
+            $"{{""intnumgrupo_relac"":[24300],""numgruporelac_prosp"":{numero},""num_prospect"":24300,{fim}""empresa"":0,""obra"":"""",""usr_logado"":""ana""}}")
+        Dim grupos = Function(visao As Integer) String.Join("|", JArray.Parse(api.Postar("Prospect/ConsultarGrupoDeRelacionamentoSemEmpresaObra",
+            $"{{""num_prosp"":24300,""todos"":false,""enum_visao"":{visao}}}"))(0).First.First.Skip(1).Select(Function(l) $"{l("Num_pgr")} {l("Descr_grlc")}"))
+
+        gravar(0, "")
+        Dim grupo = JArray.Parse(api.Postar("Prospect/ConsultarGrupoDeRelacionamentoDoProspect", "{""num_prospect"":24300,""num_grupo"":24300,""numgrupo_prospect"":1}"))(0)("ProspGrupoRel").Skip(1).Single()
+        Assert.Equal("1 Compra 24300 ana", $"{grupo("Num_pgr")} {grupo("Descr_grlc")} {grupo("UsrCad_pgr")}")
+        Dim abertos = JArray.Parse(api.Postar("Prospect/ConsultarAgrupRelacionamentoDoProspectSemDataFim", "{""num_prosp"":24300,""num_grlc"":24300,""num_pgr"":1}"))(0).First.First.Skip(1)
+        Assert.Equal({"24300 5", "24301 10"}, abertos.Select(Function(l) $"{l("NumRlc_par")} {(CDate(l("DataPrev_par")) - Date.Today).Days}").OrderBy(Function(l) l))
+        Assert.Equal("1 Compra 24300", grupos(0))
+
+        gravar(1, """data_fim"":""2026-09-30"",")
+        Assert.Equal("", grupos(0))
+        Assert.Equal("1 Compra 24300", grupos(1))
+        Assert.Empty(JArray.Parse(api.Postar("Prospect/ConsultarAgrupRelacionamentoDoProspectSemDataFim", "{""num_prosp"":24300,""num_grlc"":24300,""num_pgr"":1}"))(0).First.First.Skip(1))
+    End Sub
+
+    ''' <summary>
+    ''' Two follow-ups saved for one relationship of a prospect's group (GravarAcompanhamentoDoProspect, number 0: new ones) get numbers
+    ''' 1 and 2: ConsultarAcompanhamentoPorChave reads the second by its key with its text and dates, and
+    ''' ConsultarTodosAcompanhamentosPorProspGrupoRelacionamento lists both, newest first, with the relationship's and the group's names.
+    ''' </summary>
+    <Fact>
+    Public Sub AcompanhamentosGravadosLidosPelaChaveEPeloRelacionamento()
+        api.Executar("INSERT INTO GrupoRelacionamento (Num_grlc, Descr_grlc) VALUES (24310, 'Compra 24310')")
+        api.Executar("INSERT INTO Relacionamento (Num_rlc, Descr_rlc) VALUES (24310, 'Visita 24310')")
+        Dim gravar = Sub(obs As String, dia As String) api.Postar("Prospect/GravarAcompanhamentoDoProspect", "{""num_acomp"":0,""num_pgr"":1,""num_grlc"":24310,""num_rlc"":24310,""num_prosp"":24310," &
+            $"""usr_cad"":""ana"",""data_cadastro"":""{dia}"",""data_acomp"":""{dia}"",""obs_acomp"":""{obs}""}}")
+        gravar("Ligou 24310", "2024-03-01")
+        gravar("Visitou 24310", "2024-03-08")
+
+        Dim chave = "{""num_prosp"":24310,""num_grlc"":24310,""num_pgr"":1,""num_rlc"":24310"
+        Dim segundo = JArray.Parse(api.Postar("Prospect/ConsultarAcompanhamentoPorChave", chave & ",""num_acomp"":2}"))(0)("ProspectAcomp").Skip(1).Single()
+        Assert.Equal("Visitou 24310 ana 2024-03-08", $"{segundo("Obs_ppa")} {segundo("UsrCad_ppa")} {CDate(segundo("DataAcomp_ppa")):yyyy-MM-dd}")
+        Dim todos = JArray.Parse(api.Postar("Prospect/ConsultarTodosAcompanhamentosPorProspGrupoRelacionamento", chave & "}"))(0)("ProspectAcomp").Skip(1)
+        Assert.Equal({"2 Visitou 24310 Visita 24310 Compra 24310", "1 Ligou 24310 Visita 24310 Compra 24310"},
+                     todos.Select(Function(l) $"{l("Num_ppa")} {l("Obs_ppa")} {l("Descr_rlc")} {l("Descr_grlc")}"))
+    End Sub
 End Class
