@@ -309,6 +309,7 @@ Public Class GerRevisaoGeral
             Return DadosRevisao.Codigo_RevGer
 
         Catch ex As Exception
+            transacao.RollbackTransaction()
             Throw
         End Try
     End Function

@@ -84,4 +84,29 @@ Public Class RevisaoGeralTests
 
         Assert.Equal(1, CInt(api.Executar("SELECT COUNT(*) FROM RevisaoGeral WHERE Descricao_RevGer = 'Revisao 65130'")))
     End Sub
+
+    ''' <summary>
+    ''' A new revision the table refuses (no user) answers an error and leaves no transaction open on the site's thread
+    ''' that took it: the revisions altered between such refusals, whichever of the site's threads takes them, are all
+    ''' committed.
+    ''' </summary>
+    <Fact>
+    Public Sub RevisaoRecusadaPelaTabelaNaoDeixaATransacaoAberta()
+        For codigo = 23501 To 23515
+            api.Executar($"INSERT INTO RevisaoGeral (Codigo_RevGer, Descricao_RevGer, FreqUtilizacao_RevGer, AntUtilizacao_RevGer) VALUES ({codigo}, 'Revisao {codigo}', 2350, 50)")
+        Next
+
+        For codigo = 23501 To 23515
+            Dim recusada = api.Cliente.PostAsync("api/v1/RevisaoGeral/GravarRevisaoGeral", New StringContent("{""tipo_operacao"":8,""dados_revisao"":{" &
+                """descricao_revger"":""Revisao 23500"",""frequtilizacao_revger"":2350,""antutilizacao_revger"":50,""dataalt_revger"":""2024-03-01""}}",
+                Text.Encoding.UTF8, "application/json")).Result
+            Assert.Equal(Net.HttpStatusCode.InternalServerError, recusada.StatusCode)
+
+            api.Postar("RevisaoGeral/GravarRevisaoGeral", "{""tipo_operacao"":""Alteracao"",""dados_revisao"":{""codigo_revger"":" & codigo & "," &
+                """descricao_revger"":""Revisao " & codigo & " alterada"",""frequtilizacao_revger"":2350,""antutilizacao_revger"":50,""dataalt_revger"":""2024-03-01"",""usralt_revger"":""U23501""}}")
+        Next
+
+        Assert.Equal(15, CInt(api.Executar("SELECT COUNT(*) FROM RevisaoGeral WHERE Codigo_RevGer BETWEEN 23501 AND 23515 AND Descricao_RevGer LIKE '% alterada'")))
+        Assert.Equal(0, CInt(api.Executar("SELECT COUNT(*) FROM RevisaoGeral WHERE Descricao_RevGer = 'Revisao 23500'")))
+    End Sub
 End Class
