@@ -278,9 +278,11 @@ Partial Public Class GerProventoDesconto
                         resul = ConsultarProventosDescontosGeraisPorChave(infoPD.CodProvDesc_PD)
 
                         ' A code missing from the catalogue stops the loop with a message and
-                        ' Sucesso False. Later items are not processed.
+                        ' Sucesso False. Later items are not processed, and the copies made
+                        ' before it are rolled back.
                         If resul.RowCount = 0 Then
                             resultado.AddMensagem("Não foi encontrado o provento/desconto " & infoPD.CodProvDesc_PD.ToString)
+                            transacao.RollbackTransaction()
                             Return resultado
                         End If
                         ' The catalogue row is read before the save so that the log records the

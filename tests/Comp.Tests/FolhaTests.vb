@@ -27,4 +27,31 @@ Public Class FolhaTests
         Assert.True(entrada.LoadByPrimaryKey(27800, 1))
         Assert.Equal(12.0, entrada.Qtde_MovF)
     End Sub
+
+    ''' <summary>
+    ''' Copying back to the general catalogue a rubric the catalogue no longer has (GerProventoDesconto.CopiarProvDescParaGeral,
+    ''' which no route of the API reaches) is refused with a message and closes the transaction it opened: a prospect
+    ''' deleted next on the same thread is gone for another connection.
+    ''' </summary>
+    <Fact>
+    Public Sub CopiaParaOGeralRecusadaNaoDeixaATransacaoAberta()
+        _banco.Executar("INSERT INTO ProvDesc (CodProvDesc_PD, Descricao_PD, Tipo_PD) VALUES (23890, 'Rubrica 23890', 'P')")
+        _banco.Executar("INSERT INTO Prospect (Num_ppt, Nome_ppt, Tipo_ppt) VALUES (23890, 'Prospect 23890', 0)")
+        Dim lista As New Talledex.UAU.Repositorio.ProvDesc
+        lista.LoadByPrimaryKey(23890)
+        _banco.Executar("DELETE FROM ProvDesc WHERE CodProvDesc_PD = 23890")
+        Try
+            Dim resultado = New Talledex.UAU.Comp.GerProventoDesconto().CopiarProvDescParaGeral(lista, "ANA")
+            Assert.False(resultado.Sucesso)
+            Assert.Equal("Não foi encontrado o provento/desconto 23890", resultado.Mensagem)
+
+            Call New Talledex.UAU.Comp.GerProspect().ExcluirProspect(23890)
+            Using c As New SqlClient.SqlConnection(_banco.Conexao)
+                c.Open()
+                Assert.Equal(0, CInt(New SqlClient.SqlCommand("SELECT COUNT(*) FROM Prospect WHERE Num_ppt = 23890", c).ExecuteScalar()))
+            End Using
+        Finally
+            Talledex.UAU.DAL.TransactionMgr.ThreadTransactionMgrReset()
+        End Try
+    End Sub
 End Class
