@@ -406,6 +406,8 @@ Partial Public Class GerCotacao
                 objResultadoExecucao.Sucesso = False
                 objResultadoExecucao.AddMensagem("A Lista de parcelas está vazia, processo de gravação cancelado!")
 
+                tr.RollbackTransaction()
+
                 Return objResultadoExecucao
 
             End If
@@ -538,6 +540,8 @@ Partial Public Class GerCotacao
 
                 objResultadoExecucao.Sucesso = False
                 objResultadoExecucao.AddMensagem("A Lista de parcelas está vazia, processo de gravação cancelado!")
+
+                tr.RollbackTransaction()
 
                 Return objResultadoExecucao
 

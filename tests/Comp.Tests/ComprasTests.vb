@@ -36,4 +36,31 @@ Public Class ComprasTests
         End Using
         Assert.Equal({"60002 300"}, linhas.Rows.Cast(Of DataRow)().Select(Function(r) $"{r(0)} {Convert.ToDecimal(r(1)):0}"))
     End Sub
+
+    ''' <summary>
+    ''' Saving an empty list of a quotation's instalments (GerCotacao.GravarParcelasDaCotacao, both forms, which no route
+    ''' of the API reaches) is refused with a message and closes the transaction it opened: a prospect deleted next on
+    ''' the same thread is gone for another connection.
+    ''' </summary>
+    <Fact>
+    Public Sub ParcelasDaCotacaoVaziasRecusadasNaoDeixamATransacaoAberta()
+        _banco.Executar("INSERT INTO Prospect (Num_ppt, Nome_ppt, Tipo_ppt) VALUES (23891, 'Prospect 23891', 0)")
+        Dim cotacao As New Talledex.UAU.Comp.GerCotacao()
+        Dim vazia = New Talledex.UAU.Repositorio.Parcela_cotInfo() {}
+        Try
+            Dim agrupada = cotacao.GravarParcelasDaCotacao(vazia, False, 30, "ANA")
+            Dim porEntrega = cotacao.GravarParcelasDaCotacao(vazia, "ANA", 10, 30)
+            Assert.False(agrupada.Sucesso)
+            Assert.False(porEntrega.Sucesso)
+            Assert.Contains("A Lista de parcelas está vazia", porEntrega.Mensagem)
+
+            Call New Talledex.UAU.Comp.GerProspect().ExcluirProspect(23891)
+            Using c As New SqlClient.SqlConnection(_banco.Conexao)
+                c.Open()
+                Assert.Equal(0, CInt(New SqlClient.SqlCommand("SELECT COUNT(*) FROM Prospect WHERE Num_ppt = 23891", c).ExecuteScalar()))
+            End Using
+        Finally
+            Talledex.UAU.DAL.TransactionMgr.ThreadTransactionMgrReset()
+        End Try
+    End Sub
 End Class
