@@ -1,5 +1,7 @@
 ' The fiscal entries import (043 Fiscal, 066 GerLancamentoFiscalImp) checks the document against its XSD
-' (Importacao.ArquivosImportacao.LancFiscal_XSD) before it reads it.
+' (Importacao.ArquivosImportacao.LancFiscal_XSD) before it reads it. A product line of an incoming
+' invoice (066 ItensNotasFiscaisEntProduto.Validar) or of an outgoing one (ItensNotasFiscaisProduto.Validar)
+' with an ICMS base must carry an ICMS rate.
 Imports System.Xml
 Imports Talledex.UAU.Fiscal
 
@@ -21,5 +23,45 @@ Public Class FiscalTests
             Assert.Contains("<Valor>10.5</Valor>", xml)
             Assert.False(gerenciador.ValidaXMLcomXSD(xml.Replace("<Valor>10.5</Valor>", "<Valor>dez</Valor>")).Sucesso)
         End Using
+    End Sub
+
+    ''' <summary>
+    ''' Validating a product line of an incoming invoice: a line with an ICMS base of 100 and no ICMS
+    ''' rate is refused with the rule's message, and the same line with a rate of 18 is not.
+    ''' </summary>
+    <Fact>
+    Public Sub ItemDeProdutoComBaseDeICMSSemAliquotaERecusado()
+        Dim item As New ClassesDeNegocio.NFEntrada.ItensNotasFiscaisEntProduto With {
+            .NumProd_infep = "16300", .Qtde_infep = 2, .ValUnit_infep = 50, .ValTotProd_infep = 100,
+            .Tipo_infep = "M", .ValBaseIcms_Infep = 100, .PorcICMS_Infep = 0}
+        Const regra As String = "Se existir base de ICMS deverá existir alíquota de ICMS para o produto [16300]"
+
+        Dim semAliquota = item.Validar("RC", "GO", "GO", False, False, 3)
+        Assert.False(semAliquota.Sucesso)
+        Assert.Contains(regra, semAliquota.Mensagem)
+
+        item.PorcICMS_Infep = 18
+        Dim comAliquota = item.Validar("RC", "GO", "GO", False, False, 3)
+        Assert.True(comAliquota.Sucesso, comAliquota.Mensagem)
+    End Sub
+
+    ''' <summary>
+    ''' Validating the product lines of an outgoing invoice: a line with an ICMS base of 100 and no ICMS
+    ''' rate gets the rule's message, and the same line with a rate of 18 does not.
+    ''' </summary>
+    <Fact>
+    Public Sub ItemDeProdutoDaNotaDeSaidaComBaseDeICMSSemAliquotaERecusado()
+        Dim nota As New ClassesDeNegocio.NFSaida.NotaFiscalSaida
+        nota.xw.Especie_nf = "RC"
+        Dim item As New ClassesDeNegocio.NFSaida.ItensNotasFiscaisProduto With {
+            .NumProd_infp = "16301", .ValBaseIcms_Infp = 100, .PorcICMS_Infp = 0}
+        Const regra As String = "Se existir base de ICMS deverá existir alíquota de ICMS para o produto 16301"
+
+        Dim semAliquota = item.Validar(nota, New List(Of ClassesDeNegocio.NFSaida.ItensNotasFiscaisProduto) From {item}, "GO", "GO", 3)
+        Assert.False(semAliquota.Sucesso)
+        Assert.Contains(regra, semAliquota.Mensagem)
+
+        item.PorcICMS_Infp = 18
+        Assert.DoesNotContain(regra, item.Validar(nota, New List(Of ClassesDeNegocio.NFSaida.ItensNotasFiscaisProduto) From {item}, "GO", "GO", 3).Mensagem)
     End Sub
 End Class

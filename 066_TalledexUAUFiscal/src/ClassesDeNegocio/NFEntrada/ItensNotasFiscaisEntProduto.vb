@@ -284,7 +284,7 @@ Namespace ClassesDeNegocio.NFEntrada
 
                 ' The rate is required only when the ICMS base is greater than zero. With a zero
                 ' or negative base this check passes whatever the rate is.
-                If Not validacoesNF.FoiInformadoBaseEAliquota(Me.ValBaseIcms_Infep > 0, Me.PorcICMS_Infep) Then
+                If Not validacoesNF.FoiInformadoBaseEAliquota(Me.ValBaseIcms_Infep, Me.PorcICMS_Infep) Then
                     resultado.AddMensagem("Se existir base de ICMS deverá existir alíquota de ICMS para o produto [" & Me.NumProd_infep & "]")
                     resultado.Sucesso = False
                 End If

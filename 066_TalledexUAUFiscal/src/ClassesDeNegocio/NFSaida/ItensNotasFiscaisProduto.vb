@@ -647,9 +647,8 @@ Namespace ClassesDeNegocio.NFSaida
 
                     End If
 
-                    ' The base test is passed as a Boolean, so a rate is required only for lines
-                    ' whose ICMS base is above zero.
-                    If valNota.FoiInformadoBaseEAliquota(itemNota.ValBaseIcms_Infp > 0, itemNota.PorcICMS_Infp) = False Then
+                    ' A rate is required only for lines whose ICMS base is above zero.
+                    If valNota.FoiInformadoBaseEAliquota(itemNota.ValBaseIcms_Infp, itemNota.PorcICMS_Infp) = False Then
 
                         res.AddMensagem(String.Format("Se existir base de ICMS deverá existir alíquota de ICMS para o produto {0} ", itemNota.NumProd_infp))
                         res.Sucesso = False
