@@ -151,8 +151,6 @@ Public Class Utils
             If Not file.Exists Then
                 Return False
             End If
-            ' This compares ProductVersion, while BuscarVersaoArquivo reads FileVersion, and the
-            ' two can differ within one file.
             Dim fileVersionInfo As FileVersionInfo = FileVersionInfo.GetVersionInfo(file.FullName)
 
             ' A file without a version resource has no ProductVersion and is reported as not
@@ -232,10 +230,10 @@ Public Class Utils
 
         Try
             Dim file As FileVersionInfo = FileVersionInfo.GetVersionInfo(SubPath(path, arquivo))
-            If file.FileVersion Is Nothing Then
+            If file.ProductVersion Is Nothing Then
                 Return ""
             End If
-            Return file.FileVersion
+            Return file.ProductVersion
         Catch ex As Exception
             Throw
         End Try

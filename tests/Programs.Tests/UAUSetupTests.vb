@@ -125,6 +125,30 @@ Public Class UAUSetupTests
     End Sub
 
     <Fact>
+    Public Sub SETUPSP_o_GerModulosSvc_acha_o_setup_do_destino_pela_versao_de_produto()
+        ' The service reads the folders from its own folder. Its setup has a product version other than its file
+        ' version (2.9.3+<commit> and 2.9.3, as the tests' own xunit.assert.dll): the service reads the setup's
+        ' version and finds the file by that version, so it goes on to install it (here the setup fails to
+        ' start) instead of reporting it missing.
+        Dim servico = Saida("063_part")
+        Dim nome = "setup-" & Guid.NewGuid().ToString("N")
+        Directory.CreateDirectory(Path.Combine(servico, nome & "o"))
+        Directory.CreateDirectory(Path.Combine(servico, nome & "d"))
+        File.Copy(Path.Combine(Path.GetDirectoryName(GetType(Assert).Assembly.Location), "xunit.assert.dll"), Path.Combine(servico, nome & "d\setup.exe"))
+        Try
+            Using New Servico("063_part", "GerModulosSvc.exe", 8734)
+                Dim saidaTexto = Rodar(PastaTemporaria(), setup, "/SETUPSP /PO=" & nome & "o /P=" & nome & "d /Asetup.exe /N" & nome & " /V1.0")
+                Assert.DoesNotContain("não existe o arquivo de instalação do setup", saidaTexto)
+                Assert.Contains("Instalando o Setup UAU", saidaTexto)
+            End Using
+        Finally
+            Directory.Delete(Path.Combine(servico, nome & "o"), True)
+            Directory.Delete(Path.Combine(servico, nome & "d"), True)
+            File.Delete(Path.Combine(servico, nome & "d\setup.exe"))
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub REGCOMPSETUPSP_registra_so_com_o_setup_instalado()
         Using New Servico("063_part", "GerModulosSvc.exe", 8734)
             Dim saidaTexto = Rodar(PastaComArquivos(), setup, "/REGCOMPSETUPSP /P=orig /Fcomp.ocx:vb6 /Asetup.exe /NSetupUAU /V1.0")
