@@ -39,26 +39,32 @@ Public Class ComprasTests
 
     ''' <summary>
     ''' Saving an empty list of a quotation's instalments (GerCotacao.GravarParcelasDaCotacao, both forms, which no route
-    ''' of the API reaches) is refused with a message and closes the transaction it opened: a prospect deleted next on
-    ''' the same thread is gone for another connection.
+    ''' of the API reaches) is refused with a message and closes the transaction it opened: after each form, a prospect
+    ''' deleted next on the same thread is gone for another connection.
     ''' </summary>
     <Fact>
     Public Sub ParcelasDaCotacaoVaziasRecusadasNaoDeixamATransacaoAberta()
-        _banco.Executar("INSERT INTO Prospect (Num_ppt, Nome_ppt, Tipo_ppt) VALUES (23891, 'Prospect 23891', 0)")
+        _banco.Executar("INSERT INTO Prospect (Num_ppt, Nome_ppt, Tipo_ppt) VALUES (23891, 'Prospect 23891', 0), (18200, 'Prospect 18200', 0)")
         Dim cotacao As New Talledex.UAU.Comp.GerCotacao()
         Dim vazia = New Talledex.UAU.Repositorio.Parcela_cotInfo() {}
+        ' Each form gets its own deletion: a rollback at any depth closes the whole transaction, so the second form's
+        ' rollback would hide a transaction the first form left open.
+        Dim restantesAposExcluir = Function(prospect As Integer)
+                                       Call New Talledex.UAU.Comp.GerProspect().ExcluirProspect(prospect)
+                                       Using c As New SqlClient.SqlConnection(_banco.Conexao)
+                                           c.Open()
+                                           Return CInt(New SqlClient.SqlCommand($"SELECT COUNT(*) FROM Prospect WHERE Num_ppt = {prospect}", c).ExecuteScalar())
+                                       End Using
+                                   End Function
         Try
             Dim agrupada = cotacao.GravarParcelasDaCotacao(vazia, False, 30, "ANA")
-            Dim porEntrega = cotacao.GravarParcelasDaCotacao(vazia, "ANA", 10, 30)
             Assert.False(agrupada.Sucesso)
+            Assert.Equal(0, restantesAposExcluir(23891))
+
+            Dim porEntrega = cotacao.GravarParcelasDaCotacao(vazia, "ANA", 10, 30)
             Assert.False(porEntrega.Sucesso)
             Assert.Contains("A Lista de parcelas está vazia", porEntrega.Mensagem)
-
-            Call New Talledex.UAU.Comp.GerProspect().ExcluirProspect(23891)
-            Using c As New SqlClient.SqlConnection(_banco.Conexao)
-                c.Open()
-                Assert.Equal(0, CInt(New SqlClient.SqlCommand("SELECT COUNT(*) FROM Prospect WHERE Num_ppt = 23891", c).ExecuteScalar()))
-            End Using
+            Assert.Equal(0, restantesAposExcluir(18200))
         Finally
             Talledex.UAU.DAL.TransactionMgr.ThreadTransactionMgrReset()
         End Try
