@@ -1166,16 +1166,16 @@ Public Class Orcamento
             ' CivilPes_cio = 1, under the budget, the service's item and the row's composition and input.
             planilhaCInsOrca = New PlanilhaCInsOrca
             Dim info As New PlanilhaCInsOrcaInfo
+            info.Empresa_PlaCIo = Empresa
+            info.Obra_PlaCIo = Obra
+            info.NumOrca_PlaCIo = NumeroOrcamento
+            info.Item_PlaCIo = Item
 
 
             cInsOrca.Filter = "DMT_cio > 0 And CivilPes_cio = 1"
 
             If cInsOrca.RowCount <> 0 Then
                 For Each row As DataRow In cInsOrca.GetDataSet.Tables(0).Rows
-                    info.Empresa_PlaCIo = Empresa
-                    info.Obra_PlaCIo = Obra
-                    info.NumOrca_PlaCIo = NumeroOrcamento
-                    info.Item_PlaCIo = Item
                     info.Comp_PlaCIo = row.Item("Comp_cio")
                     info.Ins_PlaCIo = row.Item("Ins_cio")
                     info.DMT_PlaCIo = row.Item("DMT_cio")
