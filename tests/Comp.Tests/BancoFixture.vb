@@ -56,6 +56,16 @@ Public NotInheritable Class BancoFixture
         End Using
     End Sub
 
+    ' The first column of the first row of sql, read on a connection of its own (outside the thread's transaction).
+    Public Function Consultar(ByVal sql As String) As Object
+        Using c As New SqlClient.SqlConnection(Conexao)
+            c.Open()
+            Using cmd As New SqlClient.SqlCommand(sql, c)
+                Return cmd.ExecuteScalar()
+            End Using
+        End Using
+    End Function
+
     Public Sub Dispose() Implements IDisposable.Dispose
         Try
             If Not _servidor.HasExited Then _servidor.Kill()

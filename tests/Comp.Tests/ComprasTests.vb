@@ -51,10 +51,7 @@ Public Class ComprasTests
         ' rollback would hide a transaction the first form left open.
         Dim restantesAposExcluir = Function(prospect As Integer)
                                        Call New Talledex.UAU.Comp.GerProspect().ExcluirProspect(prospect)
-                                       Using c As New SqlClient.SqlConnection(_banco.Conexao)
-                                           c.Open()
-                                           Return CInt(New SqlClient.SqlCommand($"SELECT COUNT(*) FROM Prospect WHERE Num_ppt = {prospect}", c).ExecuteScalar())
-                                       End Using
+                                       Return CInt(_banco.Consultar($"SELECT COUNT(*) FROM Prospect WHERE Num_ppt = {prospect}"))
                                    End Function
         Try
             Dim agrupada = cotacao.GravarParcelasDaCotacao(vazia, False, 30, "ANA")

@@ -46,10 +46,7 @@ Public Class FolhaTests
             Assert.Equal("Não foi encontrado o provento/desconto 23890", resultado.Mensagem)
 
             Call New Talledex.UAU.Comp.GerProspect().ExcluirProspect(23890)
-            Using c As New SqlClient.SqlConnection(_banco.Conexao)
-                c.Open()
-                Assert.Equal(0, CInt(New SqlClient.SqlCommand("SELECT COUNT(*) FROM Prospect WHERE Num_ppt = 23890", c).ExecuteScalar()))
-            End Using
+            Assert.Equal(0, CInt(_banco.Consultar("SELECT COUNT(*) FROM Prospect WHERE Num_ppt = 23890")))
         Finally
             Talledex.UAU.DAL.TransactionMgr.ThreadTransactionMgrReset()
         End Try

@@ -50,10 +50,7 @@ Public Class PessoasTests
         Try
             Assert.Equal(-1, gerProspect.MigrarProspectPessoa(70201, "ANA"))
             gerProspect.ExcluirProspect(70201)
-            Using c As New SqlClient.SqlConnection(_banco.Conexao)
-                c.Open()
-                Assert.Equal(0, CInt(New SqlClient.SqlCommand("SELECT COUNT(*) FROM Prospect WHERE Num_ppt = 70201", c).ExecuteScalar()))
-            End Using
+            Assert.Equal(0, CInt(_banco.Consultar("SELECT COUNT(*) FROM Prospect WHERE Num_ppt = 70201")))
         Finally
             Talledex.UAU.DAL.TransactionMgr.ThreadTransactionMgrReset()
         End Try
