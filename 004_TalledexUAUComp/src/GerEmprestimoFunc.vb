@@ -238,7 +238,7 @@ Partial Public Class GerEmprestimoFunc
 
         Try
             With infoEmprestimoFunc
-                If mesInicioExclusao <> Nothing Then
+                If mesInicioExclusao.HasValue Then
                     repEmprestimoFunc = ConsultarParcelasDoEmprestimoNaoPagasDesdeMes(.NumCapRH_timo, .Num_timo, .CodProvDesc_timo, mesInicioExclusao.Value)
                 Else
                     repEmprestimoFunc = ConsultarParcelasDoEmprestimoNaoPagas(.NumCapRH_timo, .Num_timo, .CodProvDesc_timo)

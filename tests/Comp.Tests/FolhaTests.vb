@@ -51,4 +51,27 @@ Public Class FolhaTests
             Talledex.UAU.DAL.TransactionMgr.ThreadTransactionMgrReset()
         End Try
     End Sub
+
+    ''' <summary>
+    ''' Deleting a loan's unpaid instalments from a month on (GerEmprestimoFunc.ExcluirParcelasDoEmprestimo with a month, as
+    ''' the payroll-loan import does when it updates or closes a loan; no route of the API reaches it) removes only the
+    ''' instalments of that month and later: of January and March 2024, a deletion from March keeps January's link row
+    ''' and movement.
+    ''' </summary>
+    <Fact>
+    Public Sub ExclusaoDesdeOMesMantemAsParcelasAnteriores()
+        _banco.Executar("INSERT INTO EmprestimoFunc (Num_timo, NumCapRH_timo, CodProvDesc_timo, Valor_timo, QtdeParc_timo, ValorParc_timo) VALUES (1, 13600, 13600, 200, 2, 100)")
+        For Each parcela In {(1, "2024-01-01"), (2, "2024-03-01")}
+            _banco.Executar("INSERT INTO MovFunc (NumCapRH_MovF, Num_MovF, MesMov_MovF, SemanaMov_MovF, TipoMov_MovF, CodProvDesc_MovF, Qtde_MovF, QtdeReal_MovF, Valor_MovF) " &
+                            $"VALUES (13600, {parcela.Item1}, '{parcela.Item2}', 0, 0, 13600, 1, 1, 100)")
+            _banco.Executar("INSERT INTO EmprestimoMovFunc (NumEmprestimo_EmpFunc, NumCapRH_EmpFunc, CodProvDesc_EmpFunc, NumMovF_EmpFunc, ValorParc_EmpFunc) " &
+                            $"VALUES (1, 13600, 13600, {parcela.Item1}, 100)")
+        Next
+        Dim emprestimo As New Talledex.UAU.Repositorio.EmprestimoFuncInfo With {.Num_timo = 1, .NumCapRH_timo = 13600, .CodProvDesc_timo = 13600}
+
+        Assert.True(New Talledex.UAU.Comp.GerEmprestimoFunc().ExcluirParcelasDoEmprestimo(emprestimo, New Date(2024, 3, 1)))
+
+        Assert.Equal(1, CInt(_banco.Consultar("SELECT COALESCE(SUM(NumMovF_EmpFunc), 0) FROM EmprestimoMovFunc WHERE NumCapRH_EmpFunc = 13600")))
+        Assert.Equal(1, CInt(_banco.Consultar("SELECT COALESCE(SUM(Num_MovF), 0) FROM MovFunc WHERE NumCapRH_MovF = 13600")))
+    End Sub
 End Class
