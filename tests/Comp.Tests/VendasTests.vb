@@ -147,4 +147,25 @@ Public Class VendasTests
         Assert.Equal("1000 = multa 0 + juros 0", calcular(#6/5/2024#, False))
         Assert.Equal("1040 = multa 20 + juros 20", calcular(#7/10/2024#, True))
     End Sub
+
+    ''' <summary>
+    ''' The mobile summary of rights transfers awaiting approval (CessaoDireitoIntegration.ConsultaSolicitacaoCessaoDireitoAgrupado,
+    ''' which only 043's Venda controller calls, and that file is not built) gives one row per company and site, with the
+    ''' number of transfers and their total: two transfers of site C245 (1000 and 500) and one of site D245 (300) give
+    ''' C245 with 2 and 1500, D245 with 1 and 300.
+    ''' </summary>
+    <Fact>
+    Public Sub ResumoDasCessoesDeDireitoEhUmaLinhaPorEmpresaEObra()
+        _banco.Executar("INSERT INTO Usuarios (Login_usr, Nome_usr, Status_usr) VALUES ('U24500', 'Ana', 0)")
+        _banco.Executar("INSERT INTO UsrProg (User_up, Prog_up, Atrib_up) VALUES ('U24500', 'FIMNTVENCESDIR', 126)")
+        _banco.Executar("INSERT INTO Empresas (Codigo_emp, Desc_emp) VALUES (24500, 'Empresa 24500')")
+        _banco.Executar("INSERT INTO Obras (Empresa_obr, Cod_obr, Descr_obr) VALUES (24500, 'C245', 'Torre C'), (24500, 'D245', 'Torre D')")
+        For Each cessao In {("C245", 1, 1000), ("C245", 2, 500), ("D245", 3, 300)}
+            _banco.Executar($"INSERT INTO VendaHist (Empresa_vhist, Obra_vhist, NumVend_vhist, Num_vhist, TipoMnt_vhist, ValorTot_vhist) VALUES (24500, '{cessao.Item1}', {cessao.Item2}, 1, 8, {cessao.Item3})")
+        Next
+
+        Dim resumo = New Talledex.UAU.Comp.IntegracaoMobileAPI.CessaoDeDireito.CessaoDireitoIntegration().ConsultaSolicitacaoCessaoDireitoAgrupado("24500|C245,24500|D245", "U24500", "")
+
+        Assert.Equal({"C245 2 1500", "D245 1 300"}, resumo.Select(Function(r) $"{r.codObra} {r.quantidade} {r.valorTotal}"))
+    End Sub
 End Class

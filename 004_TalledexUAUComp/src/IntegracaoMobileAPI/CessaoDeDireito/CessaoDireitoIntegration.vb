@@ -27,7 +27,7 @@ Namespace IntegracaoMobileAPI.CessaoDeDireito
                     ' also changes the detailed view.
                     lista = venda.ToList(Of SolicitacaoCessaoDireitoModel)(RNVenda.ConsultaCessaoDireito(empresaObra, numeroVenda))
                     'Agrupa a lista para retornar para o mobile como empresaObra
-                    listaRetorno = lista.GroupBy(Function(item) New With {item.codEmpresa, item.codObra}).[Select](Function(x) New SolicitacaoCessaoDireitoModel With {.codEmpresa = x.Key.codEmpresa, .descEmpresa = x.First.descEmpresa, .codObra = x.Key.codObra, .descObra = x.First.descObra, .quantidade = x.Count, .valorTotal = x.Sum(Function(y) y.valorTotal), .usuarioAprovacao = x.First.usuarioAprovacao}).ToList
+                    listaRetorno = lista.GroupBy(Function(item) New With {Key item.codEmpresa, Key item.codObra}).[Select](Function(x) New SolicitacaoCessaoDireitoModel With {.codEmpresa = x.Key.codEmpresa, .descEmpresa = x.First.descEmpresa, .codObra = x.Key.codObra, .descObra = x.First.descObra, .quantidade = x.Count, .valorTotal = x.Sum(Function(y) y.valorTotal), .usuarioAprovacao = x.First.usuarioAprovacao}).ToList
                 End If
 
 
