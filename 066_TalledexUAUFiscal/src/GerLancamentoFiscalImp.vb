@@ -1018,7 +1018,7 @@ Public Class GerLancamentoFiscalImp
             Dim resultado As New Comp.ResultadoExecucao
             ' Dates are reduced to the first day of their month. For example, 15/03/2024 and
             ' 28/03/2024 of one company share a single closed-period check.
-            Dim lancData As Object = (From l In lancamentos Select New With {.EMPRESA_LF = l.Empresa, .DATA_LF = New DateTime(CDate(l.Data).Year, CDate(l.Data).Month, 1)}).Distinct.ToList
+            Dim lancData As Object = (From l In lancamentos Select New With {Key .EMPRESA_LF = l.Empresa, Key .DATA_LF = New DateTime(CDate(l.Data).Year, CDate(l.Data).Month, 1)}).Distinct.ToList
             resultado.Sucesso = True
             For Each item In lancData
                 Dim resultadoItem As New Comp.ResultadoExecucao

@@ -163,4 +163,29 @@ Public Class FiscalTests
         Assert.Contains("HISTORICO (É obrigatório, conforme configuração do sistema.)", campos("mensagem"))
         Assert.Equal(0, CInt(api.Executar("SELECT COUNT(*) FROM LancFiscal WHERE Empresa_lf = 32764")))
     End Sub
+
+    ''' <summary>
+    ''' Balanced accounting entries of two days of one month whose accounting is closed (closing type 4, the next month) are
+    ''' refused with the closing's message once: the month of a company is checked once, whatever its number of entries.
+    ''' </summary>
+    <Fact>
+    Public Sub LancamentosDeUmMesFechadoSaoRecusadosComUmaMensagem()
+        api.Permitir("CLIMPDADOS")
+        api.Executar("INSERT INTO Empresas (Codigo_emp, Desc_emp) VALUES (24501, 'Contabil 24501')")
+        api.Executar("INSERT INTO Obras (Empresa_obr, Cod_obr, Descr_obr) VALUES (24501, 'LF245', 'Sede')")
+        api.Executar("INSERT INTO ObrUsr (Emp_uo, Obr_uo, Usr_uo) VALUES (24501, 'LF245', '')")
+        api.Executar("INSERT INTO MascaraGeralEmpresa (Empresa_mge, Ano_mge, NumMsc_mge) VALUES (24501, 2024, 24501)")
+        api.Executar("INSERT INTO PlanoContas (NumMsc_plc, Ano_plc, Conta_plc, ResCnt_plc, Desc_plc) VALUES (24501, 2024, '1.1.24501', '0', 'Caixa'), (24501, 2024, '2.1.24501', '0', 'Fornecedores')")
+        api.Executar("INSERT INTO FechaFiscal (Empresa_Fef, Tipo_Fef, Data_Fef, Status_Fef, ContabilSocietario_fef, EncerramentoAtividade_fef) VALUES (24501, 4, '2024-06-01', 1, 0, 0)")
+        Dim lancamento = Function(dia As String, sequencia As Integer, conta As String, acao As String) $"<LancamentoFiscal><Empresa>24501</Empresa><Data>2024-05-{dia}</Data><Valor>75</Valor><Conta>{conta}</Conta>" &
+            $"<Acao>{acao}</Acao><Historico>Compra 24501</Historico><Obra>LF245</Obra><NumSequencia>{sequencia}</NumSequencia><TipoLancamento>0</TipoLancamento><ContaContraPartida/><Doc/><NumCheque/><CategoriaMovimentacaoFinanceira/><IDLanc_LF/><OBS_LF/></LancamentoFiscal>"
+        Dim xml = "<Lancamentos xmlns=""http://www.erp.example"">" & lancamento("15", 1, "1.1.24501", "D") & lancamento("15", 1, "2.1.24501", "C") &
+            lancamento("28", 2, "1.1.24501", "D") & lancamento("28", 2, "2.1.24501", "C") & "</Lancamentos>"
+
+        Dim log = api.Postar("Fiscal/ImportarLancamentosContabeis", Newtonsoft.Json.JsonConvert.SerializeObject(New With {.dadoslacamentos_xml = xml}))
+
+        Dim campos = XDocument.Parse(CStr(JToken.Parse(log))).Root.Elements().ToDictionary(Function(e) e.Name.LocalName, Function(e) e.Value)
+        Assert.Equal("false Já foi feito o fechamento fiscal contábil 05/2024, ou algum mês posterior.", campos("sucesso") & " " & campos("mensagem").Trim())
+        Assert.Equal(0, CInt(api.Executar("SELECT COUNT(*) FROM LancFiscal WHERE Empresa_lf = 24501")))
+    End Sub
 End Class
