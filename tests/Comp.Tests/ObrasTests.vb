@@ -177,4 +177,24 @@ Public Class ObrasTests
         End Using
         Assert.Equal(100, CDbl(quantidade.Rows(0)(0)))
     End Sub
+
+    ''' <summary>
+    ''' 025 Orcamento.AlterarServicoOrcamento by the service's external integration code (Orcamento/AlterarServicoOrcamento, for
+    ''' the signed-in user, which the API's tests can't give): a service whose code is written in small letters ("ext-24510")
+    ''' is found by that code and gets the new quantity.
+    ''' </summary>
+    <Fact>
+    Public Sub ServicoDoOrcamentoAlteradoPeloCodigoExternoEmMinusculas()
+        _banco.Executar("INSERT INTO Usuarios (Login_usr, Nome_usr, Status_usr) VALUES ('U24510', 'Ana', 0);
+                         INSERT INTO UsrProg (User_up, Prog_up, Atrib_up) VALUES ('U24510', 'OBORCOBR', 126);
+                         INSERT INTO Obras (Empresa_obr, Cod_obr, Descr_obr, Status_obr, ControlaServExterno_obr) VALUES (24510, 'H245', 'Torre', 0, 0);
+                         INSERT INTO Orcamento (Empresa_orc, Obra_orc, Cod_orc, Desc_orc) VALUES (24510, 'H245', 1, 'Torre');
+                         INSERT INTO Planilha (Empresa_pla, Obra_pla, NumOrca_pla, Serv_pla, Item_pla, Qdade_pla, CodExternoInteg_pla) VALUES (24510, 'H245', 1, 'S24510', '01', 100, 'ext-24510')")
+        Dim orcamento As New Talledex.UAU.Obras.Classes.Orcamento(24510, "H245", 1, "01", "S24510", "U24510") With {.codExternoIntegracao = "ext-24510"}
+
+        Dim retorno = orcamento.AlterarServicoOrcamento(150, Nothing, Nothing)
+
+        Assert.Equal("", retorno)
+        Assert.Equal(150.0, CDbl(_banco.Consultar("SELECT Qdade_pla FROM Planilha WHERE Empresa_pla = 24510")))
+    End Sub
 End Class

@@ -419,7 +419,7 @@ Public Class Orcamento
             If Not String.IsNullOrEmpty(codExternoIntegracao) Then
                 ' And binds tighter than AndAlso, so the emptiness check on CodExternoInteg_pla is
                 ' evaluated before its ToUpper call.
-                planilhaInfo = listaPlanilha.Find(Function(x) x.Item_pla.ToUpper() = Item.ToUpper() And x.Serv_pla.ToUpper() = Servico.ToUpper() And Not String.IsNullOrEmpty(x.CodExternoInteg_pla) AndAlso x.CodExternoInteg_pla.ToUpper() = codExternoIntegracao)
+                planilhaInfo = listaPlanilha.Find(Function(x) x.Item_pla.ToUpper() = Item.ToUpper() And x.Serv_pla.ToUpper() = Servico.ToUpper() And Not String.IsNullOrEmpty(x.CodExternoInteg_pla) AndAlso x.CodExternoInteg_pla.ToUpper() = codExternoIntegracao.ToUpper())
             Else
                 planilhaInfo = listaPlanilha.Find(Function(x) x.Item_pla.ToUpper() = Item.ToUpper() And x.Serv_pla.ToUpper() = Servico.ToUpper())
             End If
