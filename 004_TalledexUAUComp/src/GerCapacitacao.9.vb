@@ -32,8 +32,9 @@ Partial Public Class GerCapacitacao
 
             If oConsulta.RowCount > 0 Then
                 For i As Integer = 0 To oConsulta.RowCount - 1
-                    ' The tuple order is (CPF, registration, Num_CapRH). Callers match Item1
-                    ' against the CPF and read Item3, so the order must not change.
+                    ' The tuple order is (CPF, registration, Num_CapRH). Callers match Item1 and
+                    ' Item2 against the CPF and registration and read Item3, so the order must not
+                    ' change.
                     retorno.Add((CType(oConsulta.GetColumn("cpf_pes"), String),
                                  CType(oConsulta.GetColumn("MatFunc_CapRh"), String),
                                  CType(oConsulta.GetColumn("Num_CapRh"), String)))
@@ -67,12 +68,12 @@ Partial Public Class GerCapacitacao
 
             For Each var In listaValidacao
 
-                ' If a CPF has several CapacitacaoRH records, only the Num_CapRH of the first
-                ' returned row is used. The lookup query has no ORDER BY.
-                Dim numcapRH As String = listaNumCapRH.Where(Function(x) x.Item1 = var.Item2).Select(Function(x) x.Item3).FirstOrDefault
+                ' A CPF may hold several CapacitacaoRH records, one per registration, so the
+                ' record is the one of this CPF and registration.
+                Dim numcapRH As String = listaNumCapRH.Where(Function(x) x.Item1 = var.Item2 AndAlso x.Item2 = var.Item3).Select(Function(x) x.Item3).FirstOrDefault
 
-                ' CPFs with no CapacitacaoRH record are skipped. The result can be shorter
-                ' than the input and must not be matched to it by index.
+                ' Entries with no CapacitacaoRH record of their CPF and registration are skipped.
+                ' The result can be shorter than the input and must not be matched to it by index.
                 If numcapRH IsNot Nothing AndAlso numcapRH.Length > 0 Then
 
                     ' The builder is reused on every iteration. Clearing it keeps the previous
@@ -133,7 +134,7 @@ Partial Public Class GerCapacitacao
             Dim listaNumCapRH As List(Of (String, String, String)) = ConsultarNumCapRHPorCpf(listaCpf)
 
             For Each var In listaValidacao
-                Dim numcapRH As String = listaNumCapRH.Where(Function(x) x.Item1 = var.Item2).Select(Function(x) x.Item3).FirstOrDefault
+                Dim numcapRH As String = listaNumCapRH.Where(Function(x) x.Item1 = var.Item2 AndAlso x.Item2 = var.Item3).Select(Function(x) x.Item3).FirstOrDefault
 
                 If numcapRH IsNot Nothing AndAlso numcapRH.Length > 0 Then
 

@@ -74,4 +74,21 @@ Public Class FolhaTests
         Assert.Equal(1, CInt(_banco.Consultar("SELECT COALESCE(SUM(NumMovF_EmpFunc), 0) FROM EmprestimoMovFunc WHERE NumCapRH_EmpFunc = 13600")))
         Assert.Equal(1, CInt(_banco.Consultar("SELECT COALESCE(SUM(Num_MovF), 0) FROM MovFunc WHERE NumCapRH_MovF = 13600")))
     End Sub
+
+    ''' <summary>
+    ''' The employees of a payroll-loan file checked against the companies (GerCapacitacao.ValidarConsistenciaFuncionariosEmpresas
+    ''' and ConsultarFuncionariosEmpresas, behind the payroll-loan import, which no route of the API reaches): an employee is
+    ''' found by CPF and registration, also when the CPF holds two registrations and the one asked for is the second.
+    ''' </summary>
+    <Fact>
+    Public Sub FuncionarioDoEmprestimoEncontradoPelaMatriculaDeUmCpfComDuas()
+        _banco.Executar("INSERT INTO Empresas (Codigo_emp, Desc_emp, CGC_emp) VALUES (24520, 'Empresa 24520', '24520000000199');
+                         INSERT INTO Pessoas (Cod_pes, Nome_pes, Cpf_pes) VALUES (24520, 'Ana 24520', '24520245200');
+                         INSERT INTO CapacitacaoRH (Num_CapRH, CodPes_CapRH, MatFunc_CapRh, Empresa_CapRH, Obra_CapRH) VALUES (24520, 24520, 'M24520', 24520, 'F245'), (24521, 24520, 'M24521', 24520, 'F245')")
+        Dim pedido As New List(Of (String, String, String, String)) From {("24520000000199", "24520245200", "M24521", "2024-05-01")}
+        Dim ger As New Talledex.UAU.Comp.GerCapacitacao()
+
+        Assert.Equal({"M24521 24521 24520 F245"}, ger.ValidarConsistenciaFuncionariosEmpresas(pedido).Select(Function(f) $"{f.Item2} {f.Item4} {f.Item5} {f.Item6}"))
+        Assert.Equal({"24520245200 M24521"}, ger.ConsultarFuncionariosEmpresas(pedido).Select(Function(f) $"{f.Item1} {f.Item2}"))
+    End Sub
 End Class
