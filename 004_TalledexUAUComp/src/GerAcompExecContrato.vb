@@ -371,7 +371,7 @@ Partial Public Class GerAcompExecContrato
 
 
                                 If qtdItemCont > 0 And acomp.Sequencia_aec.Contains(".") Then
-                                    estruturaContrato = gContratos.ConsultarEstruturaPorChave(acomp.Contrato_aec, acomp.Empresa_aec, acomp.Item_aec, Mid(acomp.Sequencia_aec, 1, InStr(acomp.Sequencia_aec, ".") - 1))
+                                    estruturaContrato = gContratos.ConsultarEstruturaPorChave(acomp.Contrato_aec, acomp.Empresa_aec, itens.Item_itens, Mid(acomp.Sequencia_aec, 1, InStr(acomp.Sequencia_aec, ".") - 1))
 
                                     If estruturaContrato.RowCount > 0 Then
                                         If estruturaContrato.CodItem_est <> chaveSequencia Then

@@ -289,6 +289,33 @@ Public Class AcompContratosTests
         Assert.Equal(3, CInt(api.Executar("SELECT COUNT(*) FROM AcompExecContrato WHERE Empresa_aec = 31880")))
     End Sub
 
+    ''' <summary>
+    ''' A structure follow-up beyond its line's balance keeps the line's balance and passes the rest to the same sequence of the
+    ''' service's other contract items, only where that sequence hangs from the same root structure item: item 2, whose root
+    ''' "1" is another structure item, gets none of it, and item 3, under the same root, takes it.
+    ''' </summary>
+    <Fact>
+    Public Sub ExcessoDoAcompanhamentoDaEstruturaSoVaiAoItemDeMesmaRaiz()
+        api.Permitir("OBACCONT")
+        api.Executar("INSERT INTO Empresas (Codigo_emp, Desc_emp) VALUES (13700, 'Empresa 13700')")
+        api.Executar("INSERT INTO Obras (Empresa_obr, Cod_obr, Descr_obr) VALUES (13700, 'H137', 'Torre 13700')")
+        api.Executar("INSERT INTO Contratos (Empresa_cont, Cod_cont, Obra_cont, DtInicio_cont, DtFim_cont, Situacao_cont, Status_cont) VALUES (13700, 13700, 'H137', '2024-01-01', '2099-12-31', 0, 1)")
+        api.Executar("INSERT INTO ItensContrato (Empresa_itens, Contrato_itens, Item_itens, Serv_itens, Qtde_itens, Preco_itens) VALUES (13700, 13700, 1, 'S137', 100, 50), (13700, 13700, 2, 'S137', 100, 50), (13700, 13700, 3, 'S137', 100, 50)")
+        api.Executar("INSERT INTO ItensDeEstrutura (Codigo_cger, Desc_cger, AtInat_cger) VALUES ('BL137A', 'Bloco A', 0), ('BL137B', 'Bloco B', 0), ('AP137', 'Apartamento', 0)")
+        api.Executar("INSERT INTO EstruturaContrato (Empresa_est, Contrato_est, Item_est, Sequencia_est, Serv_est, Tipo_est, CodItem_est, Qtde_est) VALUES " &
+                     "(13700, 13700, 1, '1', 'S137', 0, 'BL137A', 10), (13700, 13700, 1, '1.1', 'S137', 0, 'AP137', 10), " &
+                     "(13700, 13700, 2, '1', 'S137', 0, 'BL137B', 20), (13700, 13700, 2, '1.1', 'S137', 0, 'AP137', 20), " &
+                     "(13700, 13700, 3, '1', 'S137', 0, 'BL137A', 20), (13700, 13700, 3, '1.1', 'S137', 0, 'AP137', 20)")
+
+        Dim resposta = JObject.Parse(api.Postar("AcompContratos/GravarAcompanhamentoContrato", "{""acomp_exec_contrato"":{""QtdeAcomp_aec"":15,""TipoTotalizacao_aec"":1,""Empresa_aec"":13700," &
+            """Contrato_aec"":13700,""Item_aec"":1,""Serv_aec"":""S137"",""Sequencia_aec"":""1.1"",""CodItem_aec"":""AP137"",""Porc_aec"":15,""DtInicio_aec"":""2024-03-01""," &
+            """DtFim_aec"":""2024-03-01"",""Status_aec"":0},""casadec_cont"":{""Qtde"":2,""Preco"":2,""Total"":2},""casadec_geral"":{""Qtde"":2,""Preco"":2,""Total"":2},""obra"":""H137"",""empresa_ativa"":13700}"))
+
+        Assert.True(resposta.Value(Of Boolean)("Sucesso"), resposta.ToString())
+        Dim gravados = Enumerable.Range(1, 3).Select(Function(i) $"{i} {CDbl(api.Executar($"SELECT COALESCE(SUM(Qtde_aec), 0) FROM AcompExecContrato WHERE Empresa_aec = 13700 AND Contrato_aec = 13700 AND Item_aec = {i}"))}")
+        Assert.Equal("1 10|2 0|3 5", String.Join("|", gravados))
+    End Sub
+
     ''' <summary>The service answers that it is connected.</summary>
     <Fact>
     Public Sub ServicoConectado()
