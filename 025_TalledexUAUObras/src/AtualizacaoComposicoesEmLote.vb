@@ -1036,7 +1036,7 @@ Public Class AtualizacaoComposicoesEmLote
                 countProcessadas += 1
                 EventosAcoesValue.onExecutarAcao($"Efetivando as atualizações para a composição {compInfo.Cod_comp}", countProcessadas, listComposicoesInfo.Count)
                 ' Repeated codes were excluded above, so the first match is the only one.
-                composicoesModelo = listComposicoesModelo.Find(Function(x) x.codigo = compInfo.Cod_comp)
+                composicoesModelo = listComposicoesModelo.Find(Function(x) x.codigo.ToUpper() = compInfo.Cod_comp.ToUpper())
                 ' Copies the marked fields onto the stored record. It sets alterado only when
                 ' something other than the user changed.
                 compInfo = RetornarInfoComposicoes(composicoesModelo, compInfo)

@@ -187,4 +187,17 @@ Public Class ComposicoesTests
         Assert.Contains($"Campo alterado: Descrição{vbLf}Valor anterior: Reboco 31090{vbLf}Valor atual: Reboco novo 31090", evento.Replace(vbCr, ""))
         Assert.DoesNotContain("C31091", evento)
     End Sub
+
+    ''' <summary>
+    ''' A batch update finds the stored composition whatever the letter case of the code sent, as the code is looked up: the
+    ''' composition stored as C23910, sent as c23910, gets the description sent.
+    ''' </summary>
+    <Fact>
+    Public Sub ComposicaoAtualizadaEmLotePeloCodigoEmMinusculas()
+        api.Permitir("OBCOMGER")
+        api.Executar("INSERT INTO Composicoes (Cod_comp, Descr_comp, Unid_comp, Custo_comp, Status_comp) VALUES ('C23910', 'Chapisco 23910', 'M2', 'D', 0)")
+
+        api.Postar("Composicoes/AtualizarComposicoes", "{""listaComposicoesAtualizar"":[{""codigo"":""c23910"",""descricao"":""Chapisco rolado 23910""}]}")
+        Assert.Equal("Chapisco rolado 23910", api.Executar("SELECT Descr_comp FROM Composicoes WHERE Cod_comp = 'C23910'"))
+    End Sub
 End Class
