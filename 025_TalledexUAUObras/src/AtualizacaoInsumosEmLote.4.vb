@@ -57,7 +57,7 @@ Partial Public Class AtualizacaoInsumosEmLote
                 ' se o insumo possui a unidade padrão atual
                 If insumoModelo.Alterar("unidade") AndAlso (insumoModelo.unidadesInsumo.FindIndex(Function(x) x.unidadePadrao = 1) = -1) Then
 
-                    Dim indexUnidInsumoGeralInfoEncontrada = listaUnidadesInsumoGeral.FindIndex(Function(x) x.CodIns_UnIns = insumoModelo.codigo AndAlso CBool(x.Padrao_UnIns))
+                    Dim indexUnidInsumoGeralInfoEncontrada = listaUnidadesInsumoGeral.FindIndex(Function(x) x.CodIns_UnIns.ToUpper() = insumoModelo.codigo.ToUpper() AndAlso CBool(x.Padrao_UnIns))
                     If indexUnidInsumoGeralInfoEncontrada <> -1 Then
                         AtualizarStatusValidadoInsumoNaLista(listInsumosGeralModelo, insumoModelo.codigo)
                         resultadoExecucao.Mensagem = $"Insumo: {insumoModelo.codigo} - {insumoModelo.descricao}"

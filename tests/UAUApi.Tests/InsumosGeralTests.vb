@@ -154,4 +154,23 @@ Public Class InsumosGeralTests
 
         Assert.Equal("Norma 51051", api.Executar("SELECT Especi_ins FROM insumossgq WHERE CodInsumo_ins = 'I51051'"))
     End Sub
+
+    ''' <summary>
+    ''' A supply sent with its code in other letters than stored (i23920 for I23920) whose only unit, its current default, is sent
+    ''' as no longer default is refused as any supply giving up its default unit with none in its place, and the unit stays default.
+    ''' </summary>
+    <Fact>
+    Public Sub UnidadePadraoAbandonadaRecusadaComOCodigoDoInsumoEmMinusculas()
+        api.Permitir("OBINSGER")
+        api.Executar("INSERT INTO ConfigGerais (Item_cfg, Configuracao_cfg, Valor_cfg) SELECT 'ConfGeral', 'WPreUnitCasasDec', '4' WHERE NOT EXISTS (SELECT 1 FROM ConfigGerais WHERE Item_cfg = 'ConfGeral' AND Configuracao_cfg = 'WPreUnitCasasDec')")
+        api.Executar("INSERT INTO Unidade (Cod_Un, Descricao_Un, AtInat_Un) VALUES ('W2392', 'Saco 23920', 0)")
+        api.Executar("INSERT INTO InsumosGeral (Cod_ins, Descr_ins, AtInat_ins) VALUES ('I23920', 'Argamassa 23920', 0)")
+        api.Executar("INSERT INTO UnidInsumoGeral (CodIns_UnIns, CodUn_UnIns, Padrao_UnIns, AtInat_UnIns, UsrCad_UnIns, DataCad_UnIns) VALUES ('I23920', 'W2392', 1, 0, 'ANA', '2024-01-01')")
+
+        Dim resposta = api.Cliente.PostAsync("api/v1/InsumosGeral/AtualizarInsumosGeral", New StringContent("{""listaInsumosAtualizar"":[{""codigo"":""i23920"",""unidadesInsumo"":" &
+            "[{""unidade"":""W2392"",""unidadePadrao"":0,""unidadeAtiva"":1}]}]}", Text.Encoding.UTF8, "application/json")).Result
+
+        Assert.Contains("A unidade padrão atual do insumo está informada para não ser mais a padrão", resposta.Content.ReadAsStringAsync().Result)
+        Assert.Equal(1, CInt(api.Executar("SELECT Padrao_UnIns FROM UnidInsumoGeral WHERE CodIns_UnIns = 'I23920'")))
+    End Sub
 End Class
