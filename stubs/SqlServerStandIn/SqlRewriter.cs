@@ -509,20 +509,27 @@ namespace SqlServerStandIn
             var rest = t.GetRange(i + 2, t.Count - i - 2);
             // The target may be an alias that the joined tables give: "DELETE t FROM Tabela AS t JOIN ...".
             bool named;
-            var table = JoinedTable(rest, target, out named);
+            SqlToken exposed;
+            var table = JoinedTable(rest, target, out named, out exposed);
             var r = new List<SqlToken> { t[0], new SqlToken(TokenKind.Word, "FROM"), table, new SqlToken(TokenKind.Word, "WHERE"), new SqlToken(TokenKind.Word, "rowid"),
-                new SqlToken(TokenKind.Word, "IN"), Sym("("), new SqlToken(TokenKind.Word, "SELECT"), target, Sym("."), new SqlToken(TokenKind.Word, "rowid"), new SqlToken(TokenKind.Word, "FROM") };
+                new SqlToken(TokenKind.Word, "IN"), Sym("("), new SqlToken(TokenKind.Word, "SELECT"), exposed, Sym("."), new SqlToken(TokenKind.Word, "rowid"), new SqlToken(TokenKind.Word, "FROM") };
             r.AddRange(rest);
             r.Add(Sym(")"));
             return r;
         }
 
+        /// <summary>Words that may follow a table of a FROM where it has no alias.</summary>
+        private static readonly HashSet<string> AliasStop = new HashSet<string> { "ON", "WHERE", "JOIN", "INNER", "LEFT", "RIGHT", "FULL", "OUTER", "CROSS", "WITH", "GROUP", "ORDER", "HAVING", "UNION", "OPTION" };
+
         /// <summary>The table that the target of a DELETE/UPDATE through a join names: the target itself, or the table it is the alias of
-        /// among the joined tables (rest); named tells whether the joined tables name the target at all.</summary>
-        private static SqlToken JoinedTable(List<SqlToken> rest, SqlToken target, out bool named)
+        /// among the joined tables (rest); named tells whether the joined tables name the target at all, and exposed is the name they give
+        /// its rows: the target, or the alias the joined tables give the target's table when the target is the table's own name
+        /// ("UPDATE Tabela SET ... FROM Tabela AS t ...", which T-SQL allows when the table is joined once).</summary>
+        private static SqlToken JoinedTable(List<SqlToken> rest, SqlToken target, out bool named, out SqlToken exposed)
         {
             var table = target;
             named = false;
+            exposed = target;
             for (int k = 0, depth = 0; k < rest.Count; k++)
             {
                 if (rest[k].IsSymbol("(")) depth++;
@@ -531,6 +538,12 @@ namespace SqlServerStandIn
                 int before = k > 0 && rest[k - 1].Is("AS") ? k - 2 : k - 1;
                 bool tableStarts = before == 0 || (before > 0 && (rest[before - 1].Is("JOIN") || rest[before - 1].Is("FROM") || rest[before - 1].IsSymbol(",")));
                 if (before >= 0 && tableStarts && (rest[before].Kind == TokenKind.Word || rest[before].Kind == TokenKind.Name)) table = rest[before];
+                else if (k == 0 || rest[k - 1].Is("JOIN") || rest[k - 1].Is("FROM") || rest[k - 1].IsSymbol(","))
+                {
+                    int alias = k + 1 < rest.Count && rest[k + 1].Is("AS") ? k + 2 : k + 1;
+                    if (alias < rest.Count && (rest[alias].Kind == TokenKind.Name || (rest[alias].Kind == TokenKind.Word && !AliasStop.Contains(rest[alias].Text.ToUpperInvariant()))))
+                        exposed = rest[alias];
+                }
                 named = true;
                 break;
             }
@@ -555,9 +568,10 @@ namespace SqlServerStandIn
             bool join = end < t.Count && t[end].Is("FROM");
             var target = t[1];
             bool named = false;
-            var table = join ? JoinedTable(t.GetRange(end + 1, t.Count - end - 1), target, out named) : target;
+            SqlToken exposed = target;
+            var table = join ? JoinedTable(t.GetRange(end + 1, t.Count - end - 1), target, out named, out exposed) : target;
             var r = new List<SqlToken> { t[0], table, t[2] };
-            var select = new List<SqlToken> { new SqlToken(TokenKind.Word, "SELECT"), target, Sym("."), new SqlToken(TokenKind.Word, "rowid"), new SqlToken(TokenKind.Word, "AS"), new SqlToken(TokenKind.Name, "__rid") };
+            var select = new List<SqlToken> { new SqlToken(TokenKind.Word, "SELECT"), exposed, Sym("."), new SqlToken(TokenKind.Word, "rowid"), new SqlToken(TokenKind.Word, "AS"), new SqlToken(TokenKind.Name, "__rid") };
             for (int n = 0; n < sets.Count; n++)
             {
                 int eq = sets[n].FindIndex(x => x.IsSymbol("="));
