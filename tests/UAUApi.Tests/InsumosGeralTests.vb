@@ -173,4 +173,21 @@ Public Class InsumosGeralTests
         Assert.Contains("A unidade padrão atual do insumo está informada para não ser mais a padrão", resposta.Content.ReadAsStringAsync().Result)
         Assert.Equal(1, CInt(api.Executar("SELECT Padrao_UnIns FROM UnidInsumoGeral WHERE CodIns_UnIns = 'I23920'")))
     End Sub
+
+    ''' <summary>
+    ''' A supply replaced by another in one composition named with its code in other letters than stored (c23930 for C23930) is
+    ''' replaced there, as the composition is looked up: the composition's item becomes the replacement.
+    ''' </summary>
+    <Fact>
+    Public Sub InsumoSubstituidoNaComposicaoInformadaEmMinusculas()
+        api.Permitir("OBINSGER")
+        api.Executar("INSERT INTO ConfigGerais (Item_cfg, Configuracao_cfg, Valor_cfg) SELECT 'ConfGeral', 'WPreUnitCasasDec', '4' WHERE NOT EXISTS (SELECT 1 FROM ConfigGerais WHERE Item_cfg = 'ConfGeral' AND Configuracao_cfg = 'WPreUnitCasasDec')")
+        api.Executar("INSERT INTO InsumosGeral (Cod_ins, Descr_ins, Unid_ins, Preco_ins, AtInat_ins) VALUES ('I23930', 'Cal 23930', 'SC', 10, 0), ('I23931', 'Cal hidratada 23931', 'SC', 12, 0)")
+        api.Executar("INSERT INTO Composicoes (Cod_comp, Descr_comp, Unid_comp, Custo_comp, Status_comp) VALUES ('C23930', 'Reboco 23930', 'M2', 'D', 0)")
+        api.Executar("INSERT INTO CompInsGeral (Comp_cins, Ins_cins, Coef_cins, Preco_cins, Unid_cins) VALUES ('C23930', 'I23930', 2, 10, 'SC')")
+
+        api.Postar("InsumosGeral/AtualizarInsumosGeral", "{""listaInsumosAtualizar"":[{""codigo"":""I23930"",""codigoInsumoSubstituirNasComposicoes"":""I23931""," &
+                   """ComposicoesSubstituir"":[{""codigoComposicao"":""c23930""}]}]}")
+        Assert.Equal("I23931", api.Executar("SELECT Ins_cins FROM CompInsGeral WHERE Comp_cins = 'C23930'"))
+    End Sub
 End Class
