@@ -719,8 +719,9 @@ Partial Public Class AtualizacaoInsumosEmLote
                         String.Join("', '",
                             info.composicoesSubstituir.FindAll(Function(w) w.codigoComposicao.Trim <> "").Select(Function(x) x.codigoComposicao).ToArray)).GetToList(Of ComposicoesInfo)()
 
-                    ' Each requested composition must match a found Cod_comp, whatever the letter case.
-                    Dim compsNaoExistem = info.composicoesSubstituir.FindAll(Function(x) Not composicoesEncontradas.Exists(Function(w) w.Cod_comp.ToUpper() = x.codigoComposicao.ToUpper()))
+                    ' Each requested composition must match a found Cod_comp, whatever the letter case; a blank
+                    ' one stands for every composition, as in the query above.
+                    Dim compsNaoExistem = info.composicoesSubstituir.FindAll(Function(x) x.codigoComposicao.Trim <> "" AndAlso Not composicoesEncontradas.Exists(Function(w) w.Cod_comp.ToUpper() = x.codigoComposicao.ToUpper()))
                     If compsNaoExistem.Count > 0 Then
                         resultado.Mensagem = "Os códigos de composições listados abaixo não existem na base de dados:"
                         resultado.Mensagem = String.Format("{0}", String.Join(", ", compsNaoExistem.Select(Function(x) x.codigoComposicao).ToArray))

@@ -190,4 +190,21 @@ Public Class InsumosGeralTests
                    """ComposicoesSubstituir"":[{""codigoComposicao"":""c23930""}]}]}")
         Assert.Equal("I23931", api.Executar("SELECT Ins_cins FROM CompInsGeral WHERE Comp_cins = 'C23930'"))
     End Sub
+
+    ''' <summary>
+    ''' A supply replaced by another with a composition left blank is replaced in every composition that holds it, as a blank
+    ''' composition code means: both compositions' items become the replacement.
+    ''' </summary>
+    <Fact>
+    Public Sub InsumoSubstituidoEmTodasAsComposicoesComAComposicaoEmBranco()
+        api.Permitir("OBINSGER")
+        api.Executar("INSERT INTO ConfigGerais (Item_cfg, Configuracao_cfg, Valor_cfg) SELECT 'ConfGeral', 'WPreUnitCasasDec', '4' WHERE NOT EXISTS (SELECT 1 FROM ConfigGerais WHERE Item_cfg = 'ConfGeral' AND Configuracao_cfg = 'WPreUnitCasasDec')")
+        api.Executar("INSERT INTO InsumosGeral (Cod_ins, Descr_ins, Unid_ins, Preco_ins, AtInat_ins) VALUES ('I23940', 'Brita 23940', 'M3', 10, 0), ('I23941', 'Brita lavada 23941', 'M3', 12, 0)")
+        api.Executar("INSERT INTO Composicoes (Cod_comp, Descr_comp, Unid_comp, Custo_comp, Status_comp) VALUES ('C23940', 'Concreto 23940', 'M3', 'D', 0), ('C23941', 'Contrapiso 23941', 'M2', 'D', 0)")
+        api.Executar("INSERT INTO CompInsGeral (Comp_cins, Ins_cins, Coef_cins, Preco_cins, Unid_cins) VALUES ('C23940', 'I23940', 0.8, 10, 'M3'), ('C23941', 'I23940', 0.1, 10, 'M3')")
+
+        api.Postar("InsumosGeral/AtualizarInsumosGeral", "{""listaInsumosAtualizar"":[{""codigo"":""I23940"",""codigoInsumoSubstituirNasComposicoes"":""I23941""," &
+                   """ComposicoesSubstituir"":[{""codigoComposicao"":""""}]}]}")
+        Assert.Equal("C23940 I23941|C23941 I23941", api.Executar("SELECT MIN(Comp_cins + ' ' + Ins_cins) + '|' + MAX(Comp_cins + ' ' + Ins_cins) FROM CompInsGeral WHERE Comp_cins IN ('C23940', 'C23941')"))
+    End Sub
 End Class
