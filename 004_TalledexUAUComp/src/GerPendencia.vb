@@ -898,7 +898,7 @@ Public Class GerPendencia
             pendInfo.NumDoc_pen = CStr(rsPend.Fields("NumDoc_pen").Value)
             pendInfo.Empresa_pen = CShort(rsPend.Fields("Empresa_pen").Value)
             pendInfo.DtAviso_pen = CDate(Format(Date.Now, "dd/MM/yyyy"))
-            pendInfo.HrAviso_pen = CDate(Format(Date.Now, "hh:mm"))
+            pendInfo.HrAviso_pen = CDate(Format(Date.Now, "HH:mm"))
 
             ' Appending "" turns a DBNull into an empty string, so both null and empty are stored
             ' as null.

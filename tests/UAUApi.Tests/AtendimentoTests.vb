@@ -466,4 +466,20 @@ Public Class AtendimentoTests
         api.Postar("Atendimento/GravarAtendimentoAutomatico", "{""empresa"":""25311"",""obra"":""A2531"",""numero_venda"":""25311"",""acao_atendimento"":25311,""comentario"":""Proposta 25311""}")
         Assert.Equal(25311, CInt(api.Executar("SELECT CodPes_atd FROM Atendimento WHERE CodCateg_atd = 'AT25311' AND Empresa_atd = 25311 AND Obra_atd = 'A2531'")))
     End Sub
+
+    ''' <summary>A pendency of a workflow step moved to another person is noticed at the hour of the move on the 24-hour clock: a move in the afternoon keeps its afternoon hour.</summary>
+    <Fact>
+    Public Sub PendenciaTransferidaAvisadaNaHoraDoDia()
+        api.Executar("INSERT INTO Usuarios (Login_usr, Nome_usr, RepresentaGrupo_usr, RepresentaDepartamento_usr) VALUES ('dep17100', 'Novo Responsavel 17100', 0, 0)")
+        api.Executar("INSERT INTO Pendencia (QuemR_Pen, QdoL_pen, Num_pen, Desc_pen, QuemL_pen, DtPrev_pen, Status_pen, ComEmail_pen, NumDoc_pen, Empresa_pen) " &
+            "VALUES ('ant17100', '2026-04-02 09:00:00', 17100, 'Vistoria 17100', 'lan17100', '2026-04-10', 0, 0, '17100', 1)")
+        api.Executar("INSERT INTO PassoWorkflowPend (NumVtwf_pwfp, NumPasso_pwfp, UsrResp_pwfp, QuemRPen_pwfp, QdoLPen_pwfp, NumPen_pwfp) VALUES (17100, 1, 'ant17100', 'ant17100', '2026-04-02 09:00:00', 17100)")
+
+        Dim antes = Date.Now
+        Assert.Equal("true", api.Postar("Atendimento/AlterarResponsPend", "{""num_pend"":17100,""quem_r"":""ant17100"",""qdo_l"":""2026-04-02T09:00:00"",""novo_resp"":""dep17100""}"))
+        Dim depois = Date.Now
+
+        Dim aviso = CDate(api.Executar("SELECT HrAviso_pen FROM Pendencia WHERE QuemR_Pen = 'dep17100' AND Desc_pen = 'Vistoria 17100'")).TimeOfDay
+        Assert.InRange(aviso, New TimeSpan(antes.Hour, antes.Minute, 0), New TimeSpan(depois.Hour, depois.Minute, 0))
+    End Sub
 End Class
