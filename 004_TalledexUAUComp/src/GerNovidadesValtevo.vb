@@ -56,7 +56,7 @@ Public Class GerNovidadesValtevo
                 ' literal.
                 .AppendLine(", '" & Replace(novidadeVersaoValtevoUsuario.UsrCad_nvau, "'", "''") & "'")
                 ' The date is written as a month-first literal.
-                .AppendLine(", '" & Format(novidadeVersaoValtevoUsuario.DataCad_nvau, "MM/dd/yyyy hh:mm:ss") & "'")
+                .AppendLine(", '" & Format(novidadeVersaoValtevoUsuario.DataCad_nvau, "MM/dd/yyyy HH:mm:ss") & "'")
                 .AppendLine(", " & IIf(novidadeVersaoValtevoUsuario.SincronizadoSuporteNet_nvau = True, 1, 0))
                 .AppendLine(" WHERE NOT EXISTS (SELECT * FROM NovidadeVersaoValtevoUsuario WHERE NumTarefa_nvau = " & novidadeVersaoValtevoUsuario.NumTarefa_nvau & " AND UsrCad_nvau = '" & Replace(novidadeVersaoValtevoUsuario.UsrCad_nvau, "'", "''") & "')")
 
@@ -107,7 +107,7 @@ Public Class GerNovidadesValtevo
                     ' The company code is concatenated without quotes, so the configured value
                     ' must be numeric.
                     .AppendLine(", " & CodigoEmp)
-                    .AppendLine(", '" & Format(novidadeVersaoValtevoUsuario.DataCad_nvau, "MM/dd/yyyy hh:mm:ss") & "'")
+                    .AppendLine(", '" & Format(novidadeVersaoValtevoUsuario.DataCad_nvau, "MM/dd/yyyy HH:mm:ss") & "'")
                     ' NOT EXISTS on the remote side keeps a resent record from creating a
                     ' duplicate there.
                     .AppendLine(" WHERE NOT EXISTS (SELECT * FROM NovidadeVersaoValtevoUsuario WHERE NumTarefa_nvau = " & novidadeVersaoValtevoUsuario.NumTarefa_nvau & " AND UsuarioUAU_nvau = '" & Replace(novidadeVersaoValtevoUsuario.UsrCad_nvau, "'", "''") & "')")

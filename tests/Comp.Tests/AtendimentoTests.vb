@@ -50,4 +50,19 @@ Public Class AtendimentoTests
         Dim ocorrencia = New Talledex.UAU.Comp.GerOcorrenciaRestricao().ConsultarOcorrenciaRestricao(18100)
         Assert.Equal("Nova D 1", $"{ocorrencia.Descr_ocr} {ocorrencia.RecDesp_ocr} {ocorrencia.AtInat_ocr}")
     End Sub
+
+    ''' <summary>
+    ''' A user's view of a release notice (004 GerNovidadesValtevo.VincularUsuarioNovidadeVisualizada, as the 008 notices
+    ''' service calls it with the current time) is stored at the hour it happened: a view at 14:30 keeps 14:30.
+    ''' </summary>
+    <Fact>
+    Public Sub NovidadeVisualizadaGuardaAHoraDoDia()
+        ' No route of the API reaches this method; the 008 notices service calls it.
+        Dim info As New Talledex.UAU.Repositorio.NovidadeVersaoValtevoUsuarioInfo With {
+            .NumTarefa_nvau = 17100, .UsrCad_nvau = "nov17100", .DataCad_nvau = New Date(2024, 3, 5, 14, 30, 0), .SincronizadoSuporteNet_nvau = True}
+
+        Call New Talledex.UAU.Comp.GerNovidadesValtevo().VincularUsuarioNovidadeVisualizada(info)
+
+        Assert.Equal(New Date(2024, 3, 5, 14, 30, 0), CDate(_banco.Consultar("SELECT DataCad_nvau FROM NovidadeVersaoValtevoUsuario WHERE NumTarefa_nvau = 17100 AND UsrCad_nvau = 'nov17100'")))
+    End Sub
 End Class
