@@ -406,4 +406,26 @@ Public Class BoletoServicesTests
         Dim pdf = Convert.FromBase64String(CStr(JArray.Parse(carne().Content.ReadAsStringAsync().Result)(0)("carne")))
         Assert.StartsWith("%PDF", Text.Encoding.ASCII.GetString(pdf, 0, 4))
     End Sub
+
+    ''' <summary>
+    ''' A proposal's slip message takes the due date of the one installment the slip pays: two installments of the
+    ''' proposal share the number and type and differ only in the general number, and only the slip's own (general
+    ''' number 2) is printed.
+    ''' </summary>
+    <Fact>
+    Public Sub MensagemDoBoletoDePropostaTrazSoAParcelaDoSeuNumeroGeral()
+        api.Executar("INSERT INTO Empresas (Codigo_emp, Desc_emp) VALUES (18600, 'Emp 18600')")
+        api.Executar("INSERT INTO Obras (Empresa_obr, Cod_obr, Descr_obr) VALUES (18600, 'H1860', 'Obra H1860')")
+        api.Executar("INSERT INTO Pessoas (Cod_pes, Nome_pes) VALUES (18600, 'Lia')")
+        api.Executar("INSERT INTO Bancos (Numero_banco, Nome_banco) VALUES (18600, 'Banco 18600')")
+        api.Executar("INSERT INTO Parcelas (Tipo_par, Descricao_par) VALUES ('186', 'Parcela')")
+        api.Executar("INSERT INTO Boleto (SeuNum_Bol, Banco_Bol, ClienteVen_Bol, Empresa_bol) VALUES (18600, 18600, 18600, 18600)")
+        api.Executar("INSERT INTO PropostaVenda (NumProp_pven, Empresa_pven, Obra_pven) VALUES (18600, 18600, 'H1860')")
+        api.Executar("INSERT INTO PropostaParcela (NumProp_ppar, NumParc_ppar, Tipo_pPar, NumParcGer_ppar, Data_ppar, TotParc_ppar) VALUES (18600, 1, '186', 1, '2024-01-10', 2)")
+        api.Executar("INSERT INTO PropostaParcela (NumProp_ppar, NumParc_ppar, Tipo_pPar, NumParcGer_ppar, Data_ppar, TotParc_ppar) VALUES (18600, 1, '186', 2, '2024-05-10', 2)")
+        api.Executar("INSERT INTO PropostaRecebAuto (NumProp_rea, TipoPpar_rea, NumParcPpar_rea, NumParcGerPpar_rea, SeuNum_rea, Banco_rea, Status_rea, ValorPar_rea) VALUES (18600, '186', 1, 2, 18600, 18600, 0, 100)")
+
+        Assert.Equal("""VENCE EM 10/05/2024""", api.Postar("BoletoServices/ObterMensagemDoBoleto",
+            "{""seu_numero"":18600,""cod_banco"":18600,""cod_empresa"":18600,""carteira"":""17"",""instrucao"":""Vence em [Data de Vencimento]""}"))
+    End Sub
 End Class

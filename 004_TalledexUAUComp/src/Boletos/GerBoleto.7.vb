@@ -158,14 +158,14 @@ Partial Public Class GerBoleto
             propostaRecebAuto.Query.AddResultExpression(strSqlJoin.ToString(), "Endereco_pend")
 
             ' The proposal row is matched by proposal number only. Its instalment is matched by
-            ' number, type and proposal.
+            ' number, type, general number and proposal.
             propostaRecebAuto.Joins.Add("PropostaVenda", JoinParameter.enumJoinType.InnerJoin)
             propostaRecebAuto.Joins("PropostaVenda").NumProp_rea.JoinColumn = "NumProp_pven"
 
             propostaRecebAuto.Joins.Add("PropostaParcela", JoinParameter.enumJoinType.InnerJoin)
             propostaRecebAuto.Joins("PropostaParcela").NumParcPpar_rea.JoinColumn = "NumParc_ppar"
             propostaRecebAuto.Joins("PropostaParcela").TipoPpar_rea.JoinColumn = "Tipo_pPar"
-            propostaRecebAuto.Joins("PropostaParcela").TipoPpar_rea.JoinColumn = "Tipo_pPar"
+            propostaRecebAuto.Joins("PropostaParcela").NumParcGerPpar_rea.JoinColumn = "NumParcGer_ppar"
             propostaRecebAuto.Joins("PropostaParcela").NumProp_rea.JoinColumn = "NumProp_ppar"
 
             ' For proposals, the slip issue date fills the extended due-date column.
