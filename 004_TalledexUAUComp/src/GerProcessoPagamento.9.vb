@@ -137,6 +137,7 @@ Partial Public Class GerProcessoPagamento
                 resultado = ExecutarValidacaoAprovacaoProcesso(codEmpresa, codObra, numeroProcesso, numeroParcela, tipoProcesso, aprovarProcesso, loginUsuario, "", True)
             Else
                 resultado.Mensagem = "O processo selecionado já foi aprovado."
+                resultado.Sucesso = (aprovarProcesso <> StatusAprovacaoProcesso.Sim)
             End If
 
             Return resultado

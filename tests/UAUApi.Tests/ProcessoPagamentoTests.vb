@@ -277,7 +277,7 @@ Public Class ProcessoPagamentoTests
     End Sub
 
     ''' <summary>
-    ''' The approval of an installment already approved is answered as such; that of an installment the user may approve
+    ''' The approval of an installment already approved is refused as such; that of an installment the user may approve
     ''' passes with no message and records nothing.
     ''' </summary>
     <Fact>
@@ -289,11 +289,13 @@ Public Class ProcessoPagamentoTests
         api.Executar("INSERT INTO Parc_Proc (Empresa_proc, Obra_Proc, Num_Proc, NumParc_Proc, StatusParc_proc, ValorParc_Proc, AcrescParc_Proc, DescParc_Proc, ConfEmissao_Proc) VALUES " &
                      "(27540, '27540', 1, 1, 0, 100, 0, 0, 1), (27540, '27540', 1, 2, 0, 100, 0, 0, 0)")
         api.Executar("INSERT INTO AprovEmissao (Empresa_apv, NumProc_apv, NumParc_apv, Obra_apv, Quem_apv, DataAprov_apv) VALUES (27540, 1, 1, '27540', 'U27541', '2024-06-10')")
-        Dim validar = Function(parcela As Integer) api.Postar("ProcessoPagamento/ValidarAprovacaoProcesso", "{""cod_empresa"":27540,""cod_obra"":""27540"",""numero_processo"":""1""," &
-            $"""numero_parcela"":""{parcela}"",""tipo_processo"":0,""login_usuario"":""U27540"",""aprovar_processo"":1}}")
+        Dim validar = Function(parcela As Integer) api.Cliente.PostAsync("api/v1/ProcessoPagamento/ValidarAprovacaoProcesso", New StringContent("{""cod_empresa"":27540,""cod_obra"":""27540"",""numero_processo"":""1""," &
+            $"""numero_parcela"":""{parcela}"",""tipo_processo"":0,""login_usuario"":""U27540"",""aprovar_processo"":1}}", Text.Encoding.UTF8, "application/json")).Result
 
-        Assert.Equal("O processo selecionado já foi aprovado.", validar(1))
-        Assert.Equal("", validar(2))
+        Dim aprovada = validar(1)
+        Assert.Equal(Net.HttpStatusCode.BadRequest, aprovada.StatusCode)
+        Assert.Equal("O processo selecionado já foi aprovado.", aprovada.Content.ReadAsStringAsync().Result)
+        Assert.Equal("", validar(2).Content.ReadAsStringAsync().Result)
         Assert.Equal("1 0", api.Executar("SELECT CAST((SELECT COUNT(*) FROM AprovEmissao WHERE Empresa_apv = 27540) AS VARCHAR) + ' ' + CAST(ConfEmissao_Proc AS VARCHAR) FROM Parc_Proc WHERE Empresa_proc = 27540 AND NumParc_Proc = 2"))
     End Sub
 
@@ -316,6 +318,29 @@ Public Class ProcessoPagamentoTests
                      $"({empresa}, '{obra(1)}', 3, 1, 1, '2024-06-10', 300, 0, 0, 0), ({empresa}, '{obra(2)}', 4, 1, 1, '2024-06-10', 400, 0, 0, 0), ({empresa}, '{obra(1)}', 5, 1, 1, '2024-06-10', 500, 0, 0, 0)")
         api.Executar($"INSERT INTO Alcada (Empresa_alc, Login_alc, Tipo_alc, Valor_alc) VALUES ({empresa}, '{usuario}', 16, 350)")
         api.Executar($"INSERT INTO AprovEmissao (Empresa_apv, NumProc_apv, NumParc_apv, Obra_apv, Quem_apv, DataAprov_apv) VALUES ({empresa}, 2, 1, '{obra(0)}', '{usuario}', '2024-06-01')")
+    End Sub
+
+    ''' <summary>
+    ''' An installment already approved is not approved again: a second approval is refused as already approved, and the
+    ''' installment keeps its one approval and stays approved for emission.
+    ''' </summary>
+    <Fact>
+    Public Sub ParcelaJaAprovadaNaoEAprovadaDeNovo()
+        PermitirAprovar("ANA")
+        api.Executar("INSERT INTO Empresas (Codigo_emp, Desc_emp) VALUES (26100, 'Empresa 26100')")
+        api.Executar("INSERT INTO Obras (Empresa_obr, Cod_obr, Descr_obr, Status_obr) VALUES (26100, '26100', 'Torre', 0)")
+        api.Executar("INSERT INTO Dados_Proc (Empresa_proc, Obra_Proc, Num_Proc, TipoDoc_Proc, Contrato_Proc) VALUES (26100, '26100', 1, 1, 0)")
+        api.Executar("INSERT INTO Parc_Proc (Empresa_proc, Obra_Proc, Num_Proc, NumParc_Proc, StatusParc_proc, DtVencParc_Proc, DtPagParc_Proc, ValorParc_Proc, AcrescParc_Proc, DescParc_Proc, Conf_Proc) VALUES (26100, '26100', 1, 1, 0, '2024-06-10', '2024-06-10', 1000, 0, 0, '')")
+        Dim aprovar = Function() api.Cliente.PostAsync("api/v1/ProcessoPagamento/AprovarProcesso", New StringContent(
+            "{""cod_empresa"":26100,""cod_obra"":""26100"",""numero_processo"":""1"",""numero_parcela"":""1"",""tipo_processo"":0,""aprovaro_processo"":1,""login_usuario"":""ANA""}",
+            Text.Encoding.UTF8, "application/json")).Result
+
+        Assert.Equal(Net.HttpStatusCode.OK, aprovar().StatusCode)
+        Dim segunda = aprovar()
+
+        Assert.Equal(Net.HttpStatusCode.BadRequest, segunda.StatusCode)
+        Assert.Equal("O processo selecionado já foi aprovado.", segunda.Content.ReadAsStringAsync().Result)
+        Assert.Equal("1 1", api.Executar("SELECT CAST((SELECT COUNT(*) FROM AprovEmissao WHERE Empresa_apv = 26100) AS VARCHAR) + ' ' + CAST(ConfEmissao_Proc AS VARCHAR) FROM Parc_Proc WHERE Empresa_proc = 26100"))
     End Sub
 
     ''' <summary>Gives a user every right in FICHEQUEEMISSAO, the program an approval is checked in for the user it names.</summary>
