@@ -244,7 +244,7 @@ Partial Public Class GerConfiguracoesUAU
     ''' </summary>
     Public Sub GravarConfigEmpresas(ByVal empresa As Short, ByVal tipo As Byte, ByVal codTipo As Short, ByVal configuracao As String, ByVal valor As String, Optional ByVal blnTransacao As Boolean = True)
         Dim parametros As ListDictionary = ParametrosConfigEmpresas(empresa, tipo, codTipo, configuracao)
-        parametros.Add(Parametro("@Valor_cfg", SqlDbType.VarChar, 255), valor)
+        parametros.Add(Parametro("@Valor_cfg", SqlDbType.VarChar, 3000), valor)
 
         Dim sql As New StringBuilder
         sql.Append("IF EXISTS (SELECT 1 FROM ConfigEmpresas WHERE CodEmp_cfg = @CodEmp_cfg AND Tipo_cfg = @Tipo_cfg AND CodTipo_cfg = @CodTipo_cfg AND Configuracao_cfg = @Configuracao_cfg) ")

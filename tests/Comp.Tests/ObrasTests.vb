@@ -197,4 +197,20 @@ Public Class ObrasTests
         Assert.Equal("", retorno)
         Assert.Equal(150.0, CDbl(_banco.Consultar("SELECT Qdade_pla FROM Planilha WHERE Empresa_pla = 24510")))
     End Sub
+
+    ''' <summary>
+    ''' 004 GerConfiguracoesUAU.GravarConfigEmpresas, through which the works groups' settings (025 GerParametrizacoesGrupo, which
+    ''' no route of the API reaches) are written to each company of the group: a company's purchase order note of 300 characters
+    ''' (WobsEmpresaOc, ConfigEmpresas.Valor_cfg VARCHAR(3000)) is stored and read back whole.
+    ''' </summary>
+    <Fact>
+    Public Sub ConfiguracaoDaEmpresaGravadaComTextoLongoInteiro()
+        Dim observacao As String = New String("x"c, 299) & "y"
+        Using configuracoes As New Talledex.UAU.Comp.GerConfiguracoesUAU
+            configuracoes.GravarConfigEmpresas(24600, 0, 0, "WobsEmpresaOc", observacao)
+
+            Assert.Equal(observacao, configuracoes.ConsultaConfigEmpresa(24600, "WobsEmpresaOc"))
+        End Using
+        Assert.Equal(300, CInt(_banco.Consultar("SELECT LEN(Valor_cfg) FROM ConfigEmpresas WHERE CodEmp_cfg = 24600 AND Configuracao_cfg = 'WobsEmpresaOc'")))
+    End Sub
 End Class
