@@ -10,7 +10,10 @@ namespace UAUADODB
 {
     internal static class Engine
     {
-        /// <summary>The command text with each ? marker (outside strings, names and comments) numbered.</summary>
+        /// <summary>
+        /// The command text with each ? marker (outside strings, names and comments) numbered as SQL Server's OLE DB
+        /// provider sends them: @P1, @P2, ... in order, so a statement may name a marker's value directly (SET x = @P1).
+        /// </summary>
         internal static string NumberMarkers(string text, out int count)
         {
             var sb = new StringBuilder(text.Length + 16);
@@ -41,7 +44,7 @@ namespace UAUADODB
                     int j = text.IndexOf("*/", i + 2, StringComparison.Ordinal); j = j < 0 ? text.Length - 1 : j + 1;
                     sb.Append(text, i, j - i + 1); i = j;
                 }
-                else if (c == '?') sb.Append("@__p").Append(count++);
+                else if (c == '?') sb.Append("@P").Append(++count);
                 else sb.Append(c);
             }
             return sb.ToString();
@@ -81,7 +84,7 @@ namespace UAUADODB
                 cmd.CommandText = NumberMarkers(text, out int markers);
                 for (int i = 0; i < ps.Count; i++)
                 {
-                    string name = markers > 0 ? "@__p" + i : (ps[i].Name.StartsWith("@") ? ps[i].Name : "@" + ps[i].Name);
+                    string name = markers > 0 ? "@P" + (i + 1) : (ps[i].Name.StartsWith("@") ? ps[i].Name : "@" + ps[i].Name);
                     if (markers > 0 && i >= markers) break;
                     bound.Add(new KeyValuePair<Parameter, SqlParameter>(ps[i], cmd.Parameters.Add(ToSql(ps[i], name))));
                 }

@@ -1,11 +1,18 @@
 ' The fiscal entries import (043 Fiscal, 066 GerLancamentoFiscalImp) checks the document against its XSD
 ' (Importacao.ArquivosImportacao.LancFiscal_XSD) before it reads it. A product line of an incoming
 ' invoice (066 ItensNotasFiscaisEntProduto.Validar) or of an outgoing one (ItensNotasFiscaisProduto.Validar)
-' with an ICMS base must carry an ICMS rate.
+' with an ICMS base must carry an ICMS rate. A note added to an electronic invoice (066 GerNotaFiscal) goes
+' below the one it already holds.
 Imports System.Xml
 Imports Talledex.UAU.Fiscal
 
+<Collection("Banco")>
 Public Class FiscalTests
+    Private ReadOnly _banco As BancoFixture
+
+    Public Sub New(ByVal banco As BancoFixture)
+        _banco = banco
+    End Sub
 
     <Fact>
     Public Sub XsdDosLancamentosAceitaOsSerializadosERecusaUmValorQueNaoENumero()
@@ -63,5 +70,19 @@ Public Class FiscalTests
 
         item.PorcICMS_Infp = 18
         Assert.DoesNotContain(regra, item.Validar(nota, New List(Of ClassesDeNegocio.NFSaida.ItensNotasFiscaisProduto) From {item}, "GO", "GO", 3).Mensagem)
+    End Sub
+
+    ''' <summary>
+    ''' 066 GerNotaFiscal.AtualizarObservacaoServicoNfe, which the NF-e services (TalledexNfeServicos, the CC-e) call with
+    ''' the tax authority's answer and no route of the API reaches: the note of outgoing electronic invoice 24600 of company
+    ''' 24600 that holds "Primeira" becomes "Primeira", a blank line, then "Segunda".
+    ''' </summary>
+    <Fact>
+    Public Sub ObservacaoDaNotaEletronicaAcrescentadaAbaixoDaExistente()
+        _banco.Executar("INSERT INTO NotaFiscalElet (Empresa_nfe, NumNf_nfe, ObsNFe_nfe) VALUES (24600, 24600, 'Primeira')")
+
+        Call New GerNotaFiscal().AtualizarObservacaoServicoNfe(24600, 24600, "Segunda", TipoNotaFiscais.Saida)
+
+        Assert.Equal("Primeira" & vbNewLine & vbNewLine & "Segunda", CStr(_banco.Consultar("SELECT ObsNFe_nfe FROM NotaFiscalElet WHERE Empresa_nfe = 24600 AND NumNf_nfe = 24600")))
     End Sub
 End Class
