@@ -310,9 +310,10 @@ Partial Public Class AtualizacaoInsumosEmLote
 
             End If
 
-            resultado = ValidarDadosUnidadesConsiderandoALista(listInsumosGeralModelo)
+            Dim resultadoUnidades = ValidarDadosUnidadesConsiderandoALista(listInsumosGeralModelo)
+            resultado.Mensagem = resultadoUnidades.Mensagem
 
-            If resultado.Sucesso = False Then Return resultado
+            If resultadoUnidades.Sucesso = False Then Return resultado
 
             resultado.Sucesso = resultado.Mensagem.Trim = ""
 

@@ -1,5 +1,5 @@
 ' Starts the SQL Server stand-in (stubs/SqlServerStandIn) with the product's tables (078's Schema.sql) on a
-' free port, and points the data layer's settings (appSettings UAUConnection and UauRolePass) at it.
+' free port, and points the data layer's settings (appSettings UAUConnection, UauRolePass and ConnStringUtilizar, as the site's Web.config sets them) at it.
 Imports System.Configuration
 Imports System.IO
 Imports System.Net
@@ -40,11 +40,12 @@ Public NotInheritable Class BancoFixture
         ' added to the configuration it was loaded with.
         Dim sistema As Object = GetType(ConfigurationManager).GetField("configSystem", BindingFlags.Static Or BindingFlags.NonPublic).GetValue(Nothing)
         Dim configuracao As Configuration = CType(sistema.GetType().GetProperty("Configuration", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(sistema), Configuration)
-        For Each chave As String In {"UAUConnection", "UauRolePass"}
+        For Each chave As String In {"UAUConnection", "UauRolePass", "ConnStringUtilizar"}
             configuracao.AppSettings.Settings.Remove(chave)
         Next
         configuracao.AppSettings.Settings.Add("UAUConnection", Conexao)
         configuracao.AppSettings.Settings.Add("UauRolePass", "senha")
+        configuracao.AppSettings.Settings.Add("ConnStringUtilizar", "0")
     End Sub
 
     Public Sub Executar(ByVal sql As String)

@@ -213,4 +213,26 @@ Public Class ObrasTests
         End Using
         Assert.Equal(300, CInt(_banco.Consultar("SELECT LEN(Valor_cfg) FROM ConfigEmpresas WHERE CodEmp_cfg = 24600 AND Configuracao_cfg = 'WobsEmpresaOc'")))
     End Sub
+
+    ''' <summary>
+    ''' 025 AtualizacaoInsumosEmLote.GravarInsumosGeral (InsumosGeral/AtualizarInsumosGeral, whose request can't name a supply's
+    ''' own replacement code): a supply made inactive while it carries a replacement code is left unsaved and the answer names
+    ''' it under the refusal of supplies that cannot be made inactive.
+    ''' </summary>
+    <Fact>
+    Public Sub InsumoComCodigoDeSubstituicaoNaoEInativadoEARecusaVemNaResposta()
+        _banco.Executar("INSERT INTO Usuarios (Login_usr, Nome_usr, Status_usr) VALUES ('U26500', 'Ana', 0);
+                         INSERT INTO UsrProg (User_up, Prog_up, Atrib_up) VALUES ('U26500', 'OBINSGER', 126);
+                         INSERT INTO ConfigGerais (Item_cfg, Configuracao_cfg, Valor_cfg) SELECT 'ConfGeral', 'WPreUnitCasasDec', '4' WHERE NOT EXISTS (SELECT 1 FROM ConfigGerais WHERE Item_cfg = 'ConfGeral' AND Configuracao_cfg = 'WPreUnitCasasDec');
+                         INSERT INTO InsumosGeral (Cod_ins, Descr_ins, Unid_ins, AtInat_ins) VALUES ('I26500', 'Areia 26500', 'M3', 0), ('I26501', 'Areia fina 26501', 'M3', 0)")
+        Dim insumo As New Talledex.UAU.Comp.InsumosGeralModelo With {.codigoInsumoSubstituir = "I26501"}
+        insumo.SetValueColumn("codigo", "I26500")
+        insumo.SetValueColumn("status", 1, True)
+
+        Dim resultado = New Talledex.UAU.Obras.AtualizacaoInsumosEmLote().GravarInsumosGeral(New List(Of Talledex.UAU.Comp.InsumosGeralModelo) From {insumo}, "U26500")
+
+        Assert.Contains("Os insumos abaixo não podem ser inativados", resultado.Mensagem)
+        Assert.False(resultado.Sucesso)
+        Assert.Equal(0, CInt(_banco.Consultar("SELECT AtInat_ins FROM InsumosGeral WHERE Cod_ins = 'I26500'")))
+    End Sub
 End Class
