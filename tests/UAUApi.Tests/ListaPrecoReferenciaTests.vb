@@ -133,4 +133,14 @@ Public Class ListaPrecoReferenciaTests
         api.Postar("ListaPrecoReferencia/GravarItensPrecoReferenciaForn", $"{{""numero_lista"":{lista},""codigo_fornecedor"":50080,""confirmar_lista"":1,""usralt_ilprf"":""ADM50080"",""listaitemprecoreferencia_forn"":[]}}")
         Assert.Equal("1 ADM50080", CStr(api.Executar($"SELECT CAST(Status_lprf AS VARCHAR) || ' ' || UsrAlt_lprf FROM ListaPrecoReferForn WHERE NumLista_lprf = {lista} AND CodForn_lprf = 50080")))
     End Sub
+
+    ''' <summary>A supplier put on a list with its input's code in small letters (i26300 for the stored I26300), which the input query finds, gets its item instead of being told the input is not registered.</summary>
+    <Fact>
+    Public Sub FornecedorInseridoComCodigoDoInsumoEmMinusculas()
+        api.Permitir("ALLISTAPRECOREF")
+        Dim lista = ListaComItemDoFornecedor(26300, False)
+        api.Postar("ListaPrecoReferencia/InserirFornecedores", $"{{""NumeroLista"":{lista},""CodigoFornecedor"":26300,""ValorMinimoPedFOB"":0,""ValorMinimoPedCIF"":0,""DataInicio"":""2026-01-01"",""DataTermino"":""2026-12-31"",""Contato"":""Ana""," &
+            """ItensPorFornecedor"":[{""CodigoItem"":""i26300"",""PrecoItem"":7,""QtdeMinima"":0,""Multiplo"":1,""DiasEntrega"":5,""TipoFrete"":0}]}")
+        Assert.Equal(7, Convert.ToInt32(api.Executar($"SELECT Preco_ilprf FROM ItensListaPrecoReferForn WHERE NumLista_ilprf = {lista} AND CodForn_ilprf = 26300")))
+    End Sub
 End Class

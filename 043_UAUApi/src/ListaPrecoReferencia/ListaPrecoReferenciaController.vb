@@ -350,7 +350,7 @@ Namespace ListaPrecoReferencia
                  }).ToList()
 
                 repositorioInsumosDBInfoGeralList = repositorioInsumosDBInfoGeralList.FindAll(Function(x) Not String.IsNullOrEmpty(x.Unid_ins))
-                itens = itens.FindAll(Function(x) repositorioInsumosDBInfoGeralList.FindIndex(Function(w) w.Cod_ins = x) = -1)
+                itens = itens.FindAll(Function(x) repositorioInsumosDBInfoGeralList.FindIndex(Function(w) UCase(w.Cod_ins) = UCase(x)) = -1)
 
                 If itens.Count <> 0 Then
                     Resultado.Mensagem = $"Os insumos ""{String.Join(", ", itens.ToArray())}"" não estão cadastrados no sistema ou não possuem unidade padrão."
