@@ -265,7 +265,13 @@ Public Class GerCaixaObra : Implements IDisposable
             resultado = ValidaAlterarCaixaObra(oCaixaObraInfo, usuario)
             If resultado.Sucesso Then
                 ' Audit fields are stamped only after validation passes, so a refused change
-                ' leaves them untouched.
+                ' leaves them untouched. The change rewrites every column, so the stored creator
+                ' and creation date are carried over.
+                oCaixaObra.LoadByPrimaryKey(oCaixaObraInfo.Num_Cx)
+                If oCaixaObra.RowCount > 0 Then
+                    oCaixaObraInfo.UsrCad_Cx = oCaixaObra.UsrCad_Cx
+                    oCaixaObraInfo.DataCad_Cx = oCaixaObra.DataCad_Cx
+                End If
                 oCaixaObraInfo.UsrAlt_Cx = usuario
                 oCaixaObraInfo.DataAlt_Cx = Now
                 oCaixaObra.Alter(oCaixaObraInfo)

@@ -309,4 +309,18 @@ Public Class CaixaObraTests
         Assert.Contains("Para a empresa 32756, histórico contábil não pode ser vazio!", gravar(CInt(api.Executar("SELECT Num_Cx FROM CaixaObra WHERE Empresa_Cx = 32756"))))
         Assert.Equal("H59100", CStr(api.Executar("SELECT HistLanc_cx FROM CaixaObra WHERE Empresa_Cx = 32756")))
     End Sub
+
+    ''' <summary>A cash entry changed from the phone app keeps who put it in and when, and records who changed it.</summary>
+    <Fact>
+    Public Sub LancamentoAlteradoMantemQuemCadastrou()
+        Cadastros(13800)
+        Lancar(13800, "D", 1, 40, #2024-03-10#)
+        Dim numero = CInt(api.Executar("SELECT Num_Cx FROM CaixaObra WHERE Empresa_Cx = 13800"))
+        api.Executar($"UPDATE CaixaObra SET UsrCad_Cx = 'ANA', DataCad_Cx = '2024-03-01' WHERE Num_Cx = {numero}")
+
+        api.Postar("CaixaObra/GravarLancamentoCaixaObra", "{""CodigoPessoa"":13800,""CodigoEmpresa"":13800,""CodigoObra"":""CX13"",""CodigoInsumo"":""CX13800"",""Usuario"":""ROOT""," &
+            $"""Tipo"":""D"",""Quantidade"":1,""Preco"":45,""DataPagamento"":""2024-03-10"",""NumeroCaixa"":{numero}}}")
+
+        Assert.Equal("45 ANA 2024-03-01 ROOT", CStr(api.Executar($"SELECT CAST(CAST(Preco_Cx AS INT) AS VARCHAR) + ' ' + ISNULL(UsrCad_Cx, '-') + ' ' + ISNULL(CONVERT(VARCHAR(10), DataCad_Cx, 120), '-') + ' ' + ISNULL(UsrAlt_Cx, '-') FROM CaixaObra WHERE Num_Cx = {numero}")))
+    End Sub
 End Class
