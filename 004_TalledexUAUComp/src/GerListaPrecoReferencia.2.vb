@@ -200,6 +200,9 @@ Partial Public Class GerListaPrecoReferencia
 
                         itemListaPrecoRefForn.Preco_ilprf = item.PrecoOrcadoIns
                         itemListaPrecoRefForn.Data_ilprf = DateTime.Now
+                        ' The change is stamped with the item's user; an item sent without one keeps the
+                        ' stored user, as the column is required.
+                        itemListaPrecoRefForn.UsrAlt_ilprf = If(item.UsrAltIlprf, itemListaPrecoRefForn.UsrAlt_ilprf)
                         If item.PrecoOrcadoIns > 0 Then
                             itemListaPrecoRefForn.DataCot_ilprf = DateTime.Now
                         Else

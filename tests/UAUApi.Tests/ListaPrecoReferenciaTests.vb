@@ -143,4 +143,13 @@ Public Class ListaPrecoReferenciaTests
             """ItensPorFornecedor"":[{""CodigoItem"":""i26300"",""PrecoItem"":7,""QtdeMinima"":0,""Multiplo"":1,""DiasEntrega"":5,""TipoFrete"":0}]}")
         Assert.Equal(7, Convert.ToInt32(api.Executar($"SELECT Preco_ilprf FROM ItensListaPrecoReferForn WHERE NumLista_ilprf = {lista} AND CodForn_ilprf = 26300")))
     End Sub
+
+    ''' <summary>A supplier's item whose budgeted price is changed is stamped with the user who changed it, not left with the one before.</summary>
+    <Fact>
+    Public Sub PrecoDoItemAlteradoRegistraQuemAlterou()
+        Dim lista = ListaComItemDoFornecedor(13810)
+        api.Postar("ListaPrecoReferencia/GravarItensPrecoReferenciaForn", $"{{""numero_lista"":{lista},""codigo_fornecedor"":13810,""usralt_ilprf"":""B13810"",""listaitemprecoreferencia_forn"":[" &
+            $"{{""CodFornecedor"":13810,""NumeroLista"":{lista},""CodIns"":""I13810"",""CodUnIns"":""M3"",""PrecoOrcadoIns"":12,""UsrAltIlprf"":""B13810""}}]}}")
+        Assert.Equal("12 B13810", CStr(api.Executar($"SELECT CAST(CAST(Preco_ilprf AS INT) AS VARCHAR) || ' ' || UsrAlt_ilprf FROM ItensListaPrecoReferForn WHERE NumLista_ilprf = {lista} AND CodForn_ilprf = 13810")))
+    End Sub
 End Class
