@@ -1013,15 +1013,15 @@ Public Class AtualizacaoComposicoesEmLote
             Next
 
             'Verificando se existe códigos repetidos de composições para não dar problema
-            listComposicoesRepetidas = listComposicoesModelo.GroupBy(Function(x) x.codigo).Where(Function(y) y.Count > 1).Select(Function(z) z.FirstOrDefault).ToList
+            listComposicoesRepetidas = listComposicoesModelo.GroupBy(Function(x) UCase(x.codigo)).Where(Function(y) y.Count > 1).Select(Function(z) z.FirstOrDefault).ToList
             ' Every copy of a repeated code is marked invalid, so none of them is updated. Codes
-            ' are compared after the normalisation done by validation.
+            ' are compared after the normalisation done by validation, whatever the letter case.
             If listComposicoesRepetidas.Count <> 0 Then
                 mensagemGeralGravacao.AppendLine($"As composições abaixo foram informados mais de uma vez para atualização, verifique:")
                 For Each compRepetida In listComposicoesRepetidas
                     mensagemGeralGravacao.AppendLine($"{compRepetida.codigo} - {compRepetida.descricao}")
                     'Invalida a composição para não ter atualização em duplicidade
-                    listComposicoesModelo.FindAll(Function(x) x.codigo = compRepetida.codigo).ForEach(Sub(y) y.validado = False)
+                    listComposicoesModelo.FindAll(Function(x) UCase(x.codigo) = UCase(compRepetida.codigo)).ForEach(Sub(y) y.validado = False)
                 Next
                 mensagemGeralGravacao.AppendLine("")
             End If

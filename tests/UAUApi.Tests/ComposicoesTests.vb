@@ -70,8 +70,8 @@ Public Class ComposicoesTests
     End Sub
 
     ''' <summary>
-    ''' Compositions updated in a batch get the description and the cost type sent (upper-cased); a code sent twice is
-    ''' refused and neither copy is written.
+    ''' Compositions updated in a batch get the description and the cost type sent (upper-cased); a code sent twice, also in
+    ''' other letters, is refused and neither copy is written.
     ''' </summary>
     <Fact>
     Public Sub ComposicoesAtualizadasEmLoteMenosAsRepetidas()
@@ -84,6 +84,8 @@ Public Class ComposicoesTests
         Assert.Equal("Pintura acrilica 16001 I", api.Executar("SELECT Descr_comp + ' ' + Custo_comp FROM Composicoes WHERE Cod_comp = 'C16001'"))
 
         Assert.Equal(HttpStatusCode.BadRequest, atualizar("{""codigo"":""C16002"",""descricao"":""Forro A""},{""codigo"":""C16002"",""descricao"":""Forro B""}"))
+        Assert.Equal("Forro 16002", api.Executar("SELECT Descr_comp FROM Composicoes WHERE Cod_comp = 'C16002'"))
+        Assert.Equal(HttpStatusCode.BadRequest, atualizar("{""codigo"":""C16002"",""descricao"":""Forro A""},{""codigo"":""c16002"",""descricao"":""Forro B""}"))
         Assert.Equal("Forro 16002", api.Executar("SELECT Descr_comp FROM Composicoes WHERE Cod_comp = 'C16002'"))
     End Sub
 
