@@ -55,7 +55,7 @@ Public Class AtendimentoTests
         Assert.Equal(1L, CLng(api.Executar("SELECT COUNT(*) FROM AvaliacaoAtendimento WHERE Num_aa = 14000")))
     End Sub
 
-    ''' <summary>AlterarResponsPend moves a pendency to another person: the old one goes, a new one with the same text and launch time is theirs, its workflow step and notes follow; an unknown pendency answers false.</summary>
+    ''' <summary>AlterarResponsPend moves a pendency to another person: the old one goes, a new one with the same text and launch time is theirs, noticed at the hour of the move on the 24-hour clock, its workflow step and notes follow; an unknown pendency answers false.</summary>
     <Fact>
     Public Sub TransfereAPendencia()
         api.Executar("INSERT INTO Usuarios (Login_usr, Nome_usr, RepresentaGrupo_usr, RepresentaDepartamento_usr) VALUES ('depois14', 'Novo Responsavel', 0, 0)")
@@ -65,10 +65,15 @@ Public Class AtendimentoTests
         api.Executar("INSERT INTO PendenciaObs (Num_pdo, QuemRPen_pdo, QdoLPen_pdo, NumPen_pdo, UsrCad_pdo, Obs_pdo, DataCad_pdo, VisivelUAUweb_pdo, Tipo_pdo) " &
             "VALUES (1, 'antes14', '2026-04-01 09:00:00', 14001, 'lanc14', 'Levar escada', '2026-04-01 09:30:00', 0, 0)")
 
+        Dim antes = Date.Now
         Assert.Equal("true", api.Postar("Atendimento/AlterarResponsPend", "{""num_pend"":14001,""quem_r"":""antes14"",""qdo_l"":""2026-04-01T09:00:00"",""novo_resp"":""depois14""}"))
+        Dim depois = Date.Now
         Assert.Equal(0L, CLng(api.Executar("SELECT COUNT(*) FROM Pendencia WHERE QuemR_Pen = 'antes14'")))
         Dim num = api.Executar("SELECT Num_pen FROM Pendencia WHERE QuemR_Pen = 'depois14' AND Desc_pen = 'Vistoria 14001' AND QdoL_pen = '2026-04-01 09:00:00'")
         Assert.NotNull(num)
+        ' The notice hour is the minute of the move: the one before or after the call, also across midnight.
+        Dim hora = Function(d As Date) New TimeSpan(d.Hour, d.Minute, 0)
+        Assert.Contains(CDate(api.Executar("SELECT HrAviso_pen FROM Pendencia WHERE QuemR_Pen = 'depois14'")).TimeOfDay, {hora(antes), hora(depois)})
         Assert.Equal(CLng(num), CLng(api.Executar("SELECT NumPen_pwfp FROM PassoWorkflowPend WHERE NumVtwf_pwfp = 14001 AND QuemRPen_pwfp = 'depois14'")))
         Assert.Equal("Levar escada", api.Executar($"SELECT Obs_pdo FROM PendenciaObs WHERE QuemRPen_pdo = 'depois14' AND NumPen_pdo = {num}"))
 
@@ -465,21 +470,5 @@ Public Class AtendimentoTests
 
         api.Postar("Atendimento/GravarAtendimentoAutomatico", "{""empresa"":""25311"",""obra"":""A2531"",""numero_venda"":""25311"",""acao_atendimento"":25311,""comentario"":""Proposta 25311""}")
         Assert.Equal(25311, CInt(api.Executar("SELECT CodPes_atd FROM Atendimento WHERE CodCateg_atd = 'AT25311' AND Empresa_atd = 25311 AND Obra_atd = 'A2531'")))
-    End Sub
-
-    ''' <summary>A pendency of a workflow step moved to another person is noticed at the hour of the move on the 24-hour clock: a move in the afternoon keeps its afternoon hour.</summary>
-    <Fact>
-    Public Sub PendenciaTransferidaAvisadaNaHoraDoDia()
-        api.Executar("INSERT INTO Usuarios (Login_usr, Nome_usr, RepresentaGrupo_usr, RepresentaDepartamento_usr) VALUES ('dep17100', 'Novo Responsavel 17100', 0, 0)")
-        api.Executar("INSERT INTO Pendencia (QuemR_Pen, QdoL_pen, Num_pen, Desc_pen, QuemL_pen, DtPrev_pen, Status_pen, ComEmail_pen, NumDoc_pen, Empresa_pen) " &
-            "VALUES ('ant17100', '2026-04-02 09:00:00', 17100, 'Vistoria 17100', 'lan17100', '2026-04-10', 0, 0, '17100', 1)")
-        api.Executar("INSERT INTO PassoWorkflowPend (NumVtwf_pwfp, NumPasso_pwfp, UsrResp_pwfp, QuemRPen_pwfp, QdoLPen_pwfp, NumPen_pwfp) VALUES (17100, 1, 'ant17100', 'ant17100', '2026-04-02 09:00:00', 17100)")
-
-        Dim antes = Date.Now
-        Assert.Equal("true", api.Postar("Atendimento/AlterarResponsPend", "{""num_pend"":17100,""quem_r"":""ant17100"",""qdo_l"":""2026-04-02T09:00:00"",""novo_resp"":""dep17100""}"))
-        Dim depois = Date.Now
-
-        Dim aviso = CDate(api.Executar("SELECT HrAviso_pen FROM Pendencia WHERE QuemR_Pen = 'dep17100' AND Desc_pen = 'Vistoria 17100'")).TimeOfDay
-        Assert.InRange(aviso, New TimeSpan(antes.Hour, antes.Minute, 0), New TimeSpan(depois.Hour, depois.Minute, 0))
     End Sub
 End Class
