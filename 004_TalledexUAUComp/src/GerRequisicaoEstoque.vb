@@ -167,7 +167,7 @@ Public Class GerRequisicaoEstoque
 
             Dim empObra As Object = "Emp" & CStr(info.EmpresaReqEst_rest) & "Obr" & info.ObraReqEst_rest
 
-            If configs.ConsultarConfigGerais(empObra, "WObrigPessMat", "0") = 1 AndAlso IsNothing(info.CodRespReqEst_rest) Then
+            If configs.ConsultarConfigGerais(empObra, "WObrigPessMat", "0") = 1 AndAlso info.IsColumnNull("CodRespReqEst_rest") Then
                 resultados.AddMensagem("É obrigatório informar o responsável pela requisição.")
                 resultados.Sucesso = False
                 Return resultados

@@ -66,4 +66,22 @@ Public Class ComprasTests
             Talledex.UAU.DAL.TransactionMgr.ThreadTransactionMgrReset()
         End Try
     End Sub
+
+    ''' <summary>
+    ''' GerRequisicaoEstoque.GravarRequisicaoEstoque (no built route of the API reaches it: its controller and the mobile
+    ''' integration that call it are not compiled): with the setting WObrigPessMat on for the company and work, a stock
+    ''' requisition saved with no person responsible is refused with the message asking for one, and nothing is written.
+    ''' </summary>
+    <Fact>
+    Public Sub RequisicaoDeEstoqueSemResponsavelRecusadaQuandoObrigatorio()
+        _banco.Executar("INSERT INTO ConfigGerais (Item_cfg, Configuracao_cfg, Valor_cfg) VALUES ('Emp18800ObrR1880', 'WObrigPessMat', '1')")
+        Dim requisicao As New Talledex.UAU.Repositorio.RequisicaoEstoqueMobInfo With {.NumReqEst_rest = 18800, .EmpresaReqEst_rest = 18800, .ObraReqEst_rest = "R1880",
+            .MesReqEst_rest = New Date(2024, 6, 1), .UsrCadReqEst_rest = "ANA", .DataCadReqEst_rest = New Date(2024, 6, 3)}
+
+        Dim resultado = New Talledex.UAU.Comp.GerRequisicaoEstoque().GravarRequisicaoEstoque(requisicao, "ANA", False)
+
+        Assert.False(resultado.Sucesso)
+        Assert.Equal("É obrigatório informar o responsável pela requisição.", resultado.Mensagem)
+        Assert.Equal(0, CInt(_banco.Consultar("SELECT COUNT(*) FROM RequisicaoEstoqueMob WHERE EmpresaReqEst_rest = 18800")))
+    End Sub
 End Class
