@@ -84,14 +84,15 @@ Public Class ListaPrecoReferenciaTests
         Assert.Equal("false", api.Postar("ListaPrecoReferencia/ExisteVinculoFornecedordaEmpresa", "{""codigo_pessoa"":60021}"))
     End Sub
 
-    ''' <summary>A supplier's budgeted price of an item of an open list, in the list's unit, is written.</summary>
+    ''' <summary>A supplier's budgeted price of an item of an open list, in the list's unit, is written and stamped with the user who changed it.</summary>
     <Fact>
     Public Sub PrecoDoItemDoFornecedorEGravado()
         Dim lista = ListaComItemDoFornecedor(60030)
         Dim resposta = JArray.Parse(api.Postar("ListaPrecoReferencia/GravarItensPrecoReferenciaForn",
-            $"{{""numero_lista"":{lista},""codigo_fornecedor"":60030,""listaitemprecoreferencia_forn"":[{{""CodFornecedor"":60030,""NumeroLista"":{lista},""CodIns"":""I60030"",""CodUnIns"":""M3"",""PrecoOrcadoIns"":12.5}}]}}"))
+            $"{{""numero_lista"":{lista},""codigo_fornecedor"":60030,""listaitemprecoreferencia_forn"":[{{""CodFornecedor"":60030,""NumeroLista"":{lista},""CodIns"":""I60030"",""CodUnIns"":""M3"",""PrecoOrcadoIns"":12.5,""UsrAltIlprf"":""B60030""}}]}}"))
         Assert.Equal("OK", CStr(resposta(0)))
         Assert.Equal(12.5D, Convert.ToDecimal(api.Executar($"SELECT Preco_ilprf FROM ItensListaPrecoReferForn WHERE NumLista_ilprf = {lista} AND CodForn_ilprf = 60030")))
+        Assert.Equal("B60030", CStr(api.Executar($"SELECT UsrAlt_ilprf FROM ItensListaPrecoReferForn WHERE NumLista_ilprf = {lista} AND CodForn_ilprf = 60030")))
     End Sub
 
     ''' <summary>A supplier put on a list with an input the list lacks: the supplier's item and the list's item (in the input's unit) are written.</summary>
@@ -142,14 +143,5 @@ Public Class ListaPrecoReferenciaTests
         api.Postar("ListaPrecoReferencia/InserirFornecedores", $"{{""NumeroLista"":{lista},""CodigoFornecedor"":26300,""ValorMinimoPedFOB"":0,""ValorMinimoPedCIF"":0,""DataInicio"":""2026-01-01"",""DataTermino"":""2026-12-31"",""Contato"":""Ana""," &
             """ItensPorFornecedor"":[{""CodigoItem"":""i26300"",""PrecoItem"":7,""QtdeMinima"":0,""Multiplo"":1,""DiasEntrega"":5,""TipoFrete"":0}]}")
         Assert.Equal(7, Convert.ToInt32(api.Executar($"SELECT Preco_ilprf FROM ItensListaPrecoReferForn WHERE NumLista_ilprf = {lista} AND CodForn_ilprf = 26300")))
-    End Sub
-
-    ''' <summary>A supplier's item whose budgeted price is changed is stamped with the user who changed it, not left with the one before.</summary>
-    <Fact>
-    Public Sub PrecoDoItemAlteradoRegistraQuemAlterou()
-        Dim lista = ListaComItemDoFornecedor(13810)
-        api.Postar("ListaPrecoReferencia/GravarItensPrecoReferenciaForn", $"{{""numero_lista"":{lista},""codigo_fornecedor"":13810,""usralt_ilprf"":""B13810"",""listaitemprecoreferencia_forn"":[" &
-            $"{{""CodFornecedor"":13810,""NumeroLista"":{lista},""CodIns"":""I13810"",""CodUnIns"":""M3"",""PrecoOrcadoIns"":12,""UsrAltIlprf"":""B13810""}}]}}")
-        Assert.Equal("12 B13810", CStr(api.Executar($"SELECT CAST(CAST(Preco_ilprf AS INT) AS VARCHAR) || ' ' || UsrAlt_ilprf FROM ItensListaPrecoReferForn WHERE NumLista_ilprf = {lista} AND CodForn_ilprf = 13810")))
     End Sub
 End Class
