@@ -162,6 +162,8 @@ Partial Public Class GerProcessoPagamento
                                         vbNewLine & "cálculo gerados para este processo no módulo folha de pagamento :" &
                                         vbNewLine & "Por favor, entre em contato com o suporte." &
                                         vbNewLine & "-----------------------------------------------------------------------------------------------------------------------"
+
+                                    Return strMsg
                                 End If
                             End If
 

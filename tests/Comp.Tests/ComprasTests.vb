@@ -84,4 +84,19 @@ Public Class ComprasTests
         Assert.Equal("É obrigatório informar o responsável pela requisição.", resultado.Mensagem)
         Assert.Equal(0, CInt(_banco.Consultar("SELECT COUNT(*) FROM RequisicaoEstoqueMob WHERE EmpresaReqEst_rest = 18800")))
     End Sub
+
+    ''' <summary>
+    ''' GerProcessoPagamento.EmitirParcela (a debit confirmation no route of the API reaches) refuses a payroll-type (18)
+    ''' instalment of company 24950 that no payroll calculation generated, as the approval check of the same process does.
+    ''' </summary>
+    <Fact>
+    Public Sub EmissaoDeParcelaDaFolhaSemCalculoERecusada()
+        _banco.Executar("INSERT INTO Dados_Proc (Empresa_proc, Num_Proc, Obra_Proc, CodForn_Proc, TipoDoc_Proc, Contrato_Proc) VALUES (24950, 1, '24950', 24951, 18, 0)")
+        _banco.Executar("INSERT INTO Parc_Proc (Empresa_proc, Obra_Proc, Num_Proc, NumParc_Proc, StatusParc_proc, ConfEmissao_Proc, TipoChq_Proc, BanContParc_Proc, ValorParc_Proc, AcrescParc_Proc, DescParc_Proc, DtPagParc_Proc) " &
+                        "VALUES (24950, '24950', 1, 1, 1, 1, 'Débito C/C', 1, 100, 0, 0, '2024-06-10')")
+
+        Dim resposta = New Talledex.UAU.Comp.GerProcessoPagamento().EmitirParcela(24950, "24950", 1, 1, "ANA", "", New Talledex.UAU.Repositorio.BancoContaUsuarios())
+
+        Assert.Contains("Não foi possível realizar a confirmação do processo: 1, da Empresa: 24950 Obra: 24950, pois o mesmo é do tipo 18 - Folha de pagamento", resposta)
+    End Sub
 End Class
