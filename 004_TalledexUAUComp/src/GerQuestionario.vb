@@ -2413,10 +2413,13 @@ Public Class GerQuestionario
 
                         If oRespostas.RowCount > 0 Then
                             'Alterar
+                            ' The change rewrites every column, so the stored creator and creation date are carried over.
+                            oRespostasInfo.UsrCad_Resp = oRespostas.UsrCad_Resp
+                            If Not oRespostas.IsColumnNull(RespostasQuest.ColumnNames.DataCad_Resp) Then oRespostasInfo.DataCad_Resp = oRespostas.DataCad_Resp
                             AlterarRespostas(oRespostasInfo)
                         Else
                             ' Only new rows are stamped with the current user and today's date.
-                            ' Altered rows keep the values carried in oRespostasInfo.
+                            ' Altered rows keep the stored creator and creation date.
                             oRespostasInfo.UsrCad_Resp = quest.UsuarioAtual
                             oRespostasInfo.DataCad_Resp = System.DateTime.Today
                             InserirRespostas(oRespostasInfo)

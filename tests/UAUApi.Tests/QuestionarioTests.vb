@@ -276,4 +276,25 @@ Public Class QuestionarioTests
         Assert.Contains("O campo observação da resposta Ruim, deve ser preenchido com mais de quatro caracteres", curta.Value(Of String)("Mensagem"))
         Assert.Equal(0, CInt(api.Executar("SELECT (SELECT COUNT(*) FROM Questionario WHERE Identificador_Quest = 'Q31770') + (SELECT COUNT(*) FROM RespostasQuest WHERE IdentQuest_Resp = 'Q31770')")))
     End Sub
+    ''' <summary>
+    ''' An answer stored by ANA on 2024-03-01 and sent again from the mobile app by BIA as a change (not a new questionnaire)
+    ''' takes the new remark and keeps who answered it first and when.
+    ''' </summary>
+    <Fact>
+    Public Sub RespostaAlteradaPeloAplicativoMantemQuemCadastrou()
+        api.Executar("INSERT INTO Formulario (Num_Form, Descr_Form, AtInat_form, RespObrigat_Form, Anexos_Form) VALUES (13950, 'Vistoria 13950', 0, 0, 0)")
+        api.Executar("INSERT INTO PergFormulario (Num_PergForm, NumForm_PergForm, Descr_PergForm, TipoResp_PergForm, TipoObjeto_PergForm, NumColunas_PergForm, Ordem_PergForm) VALUES (1, 13950, 'Limpeza', 0, 0, 1, 1)")
+        api.Executar("INSERT INTO ValoresResp (Num_ValResp, NumForm_ValResp, NumPerg_ValResp, Resp_ValResp, ComObs_ValResp, Ordem_ValResp, ObsObrigatorio_ValResp, Peso_ValResp, Anexos_ValResp) VALUES (1, 13950, 1, 'Boa', 0, 1, 0, 2, 0)")
+        api.Executar("INSERT INTO Questionario (NumForm_Quest, Identificador_Quest, UsrCad_Quest, DataCad_Quest) VALUES (13950, 'Q13950', 'ANA', '2024-03-01')")
+        api.Executar("INSERT INTO RespostasQuest (NumPergForm_Resp, NumForm_Resp, IdentQuest_Resp, NumValResp_Resp, Num_Resp, Observ_Resp, UsrCad_Resp, DataCad_Resp) VALUES (1, 13950, 'Q13950', 1, 1, 'antes', 'ANA', '2024-03-01')")
+        Dim questionario = JsonConvert.SerializeObject(New With {.Identificador = "Q13950", .NumeroFormulario = 13950, .DataAplicacao = "2024-05-02", .Usuario = "BIA",
+            .Formulario = New With {.NumeroFormulario = 13950, .Perguntas = {New With {.CodigoFormulario = 13950, .NumeroPergunta = 1, .Pergunta = "Limpeza",
+                .TipoResposta = 0, .TipoObjeto = 0, .NumeroColunas = 1, .OrdemPergunta = 1, .Respostas = {New With {.CodigoFormulario = 13950, .NumeroPergunta = 1,
+                    .Identificador = "Q13950", .NumeroValorResposta = 1, .NumeroResposta = 1, .PesoResposta = 2, .Observacao = "depois"}}}}}})
+
+        Dim resposta = JObject.Parse(api.Postar("Questionario/GravarQuestionarioMOB", JsonConvert.SerializeObject(New With {.Questionario = questionario, .Empresa = 0, .SeNovoQuestionario = False})))
+
+        Assert.True(resposta.Value(Of Boolean)("Sucesso"), resposta.ToString())
+        Assert.Equal("depois ANA 2024-03-01", CStr(api.Executar("SELECT CAST(Observ_Resp AS VARCHAR(20)) + ' ' + ISNULL(UsrCad_Resp, '-') + ' ' + ISNULL(CONVERT(VARCHAR(10), DataCad_Resp, 120), '-') FROM RespostasQuest WHERE NumForm_Resp = 13950 AND Num_Resp = 1")))
+    End Sub
 End Class
