@@ -270,7 +270,7 @@ Public Class GerCaixaObra : Implements IDisposable
                 oCaixaObra.LoadByPrimaryKey(oCaixaObraInfo.Num_Cx)
                 If oCaixaObra.RowCount > 0 Then
                     oCaixaObraInfo.UsrCad_Cx = oCaixaObra.UsrCad_Cx
-                    oCaixaObraInfo.DataCad_Cx = oCaixaObra.DataCad_Cx
+                    If Not oCaixaObra.IsColumnNull("DataCad_Cx") Then oCaixaObraInfo.DataCad_Cx = oCaixaObra.DataCad_Cx
                 End If
                 oCaixaObraInfo.UsrAlt_Cx = usuario
                 oCaixaObraInfo.DataAlt_Cx = Now

@@ -322,5 +322,11 @@ Public Class CaixaObraTests
             $"""Tipo"":""D"",""Quantidade"":1,""Preco"":45,""DataPagamento"":""2024-03-10"",""NumeroCaixa"":{numero}}}")
 
         Assert.Equal("45 ANA 2024-03-01 ROOT", CStr(api.Executar($"SELECT CAST(CAST(Preco_Cx AS INT) AS VARCHAR) + ' ' + ISNULL(UsrCad_Cx, '-') + ' ' + ISNULL(CONVERT(VARCHAR(10), DataCad_Cx, 120), '-') + ' ' + ISNULL(UsrAlt_Cx, '-') FROM CaixaObra WHERE Num_Cx = {numero}")))
+
+        ' An entry stored with no creation date keeps none: the stored NULL is not carried over as the minimum date.
+        api.Executar($"UPDATE CaixaObra SET DataCad_Cx = NULL WHERE Num_Cx = {numero}")
+        api.Postar("CaixaObra/GravarLancamentoCaixaObra", "{""CodigoPessoa"":13800,""CodigoEmpresa"":13800,""CodigoObra"":""CX13"",""CodigoInsumo"":""CX13800"",""Usuario"":""ROOT""," &
+            $"""Tipo"":""D"",""Quantidade"":1,""Preco"":46,""DataPagamento"":""2024-03-10"",""NumeroCaixa"":{numero}}}")
+        Assert.Equal("46 -", CStr(api.Executar($"SELECT CAST(CAST(Preco_Cx AS INT) AS VARCHAR) + ' ' + ISNULL(CONVERT(VARCHAR(10), DataCad_Cx, 120), '-') FROM CaixaObra WHERE Num_Cx = {numero}")))
     End Sub
 End Class
