@@ -2642,9 +2642,8 @@ Public Class GerQuestionario
                 strMsg.AppendLine("Data de aplicação não preenchida.")
             End If
 
-            ' The date is compared with DateTime.Today, so a value carrying a time after midnight
-            ' today is also refused.
-            If questPadrao.DataAplica_Quest > System.DateTime.Today Then
+            ' Only the day is compared with DateTime.Today, so any hour of today passes.
+            If questPadrao.DataAplica_Quest.Date > System.DateTime.Today Then
                 QuestionarioValido = False
                 strMsg.AppendLine("Data de aplicação '" & questPadrao.DataAplica_Quest.ToShortDateString() & "' maior que a Data atual '" _
                 & System.DateTime.Today.ToShortDateString() & "'.")
