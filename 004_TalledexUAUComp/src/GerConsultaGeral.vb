@@ -176,7 +176,7 @@ Public Class GerConsultaGeral
                 Dim par = CType(Parametros(i), IDictionary(Of String, Object)).Values(3).ToString
 
                 Dim pos As Integer
-                pos = requestParameters.FindIndex(Function(w) w.Contains(par))
+                pos = requestParameters.FindIndex(Function(w) w = par)
 
                 Dim Replace As String
                 If pos > -1 Then

@@ -127,6 +127,23 @@ Public Class RotinasGeraisTests
     End Sub
 
     ''' <summary>
+    ''' Each parameter of a saved general query takes the value sent after its own name, even when another parameter's name
+    ''' begins with it and is sent first (&lt;codigo&gt; and &lt;codigofinal&gt;).
+    ''' </summary>
+    <Fact>
+    Public Sub ConsultaGeralParametroTomaOValorDoSeuProprioNome()
+        api.Permitir("GECONSGER")
+        api.Executar("INSERT INTO Pessoas (Cod_pes, Nome_pes) VALUES (20200, 'Pessoa 20200'), (20201, 'Pessoa 20201'), (20202, 'Pessoa 20202')")
+        Dim numero = api.Postar("RotinasGerais/InserirConsultaGeral", "{""ClausulaSql"":""SELECT Nome_pes FROM Pessoas WHERE Cod_pes BETWEEN <codigo> AND <codigofinal> ORDER BY Cod_pes""," &
+            """Descricao"":""Pessoas 20200"",""CodigoPasta"":""01"",""Status"":0,""Parametros"":[" &
+            "{""Parametro"":""codigo"",""Descricao"":""Código inicial"",""Tipo"":3,""Origem"":0,""Restrito"":0,""MultiSelecao"":0,""Valor"":""1""}," &
+            "{""Parametro"":""codigofinal"",""Descricao"":""Código final"",""Tipo"":3,""Origem"":0,""Restrito"":0,""MultiSelecao"":0,""Valor"":""1""}]}")
+
+        Dim linhas = JArray.Parse(api.Postar("RotinasGerais/ExecutarConsultaGeral", $"{{""Id"":{numero},""Personalizado"":1,""Parameters"":[""codigofinal"",""20202"",""codigo"",""20200""]}}"))
+        Assert.Equal({"Pessoa 20200", "Pessoa 20201", "Pessoa 20202"}, linhas.Select(Function(l) CStr(l("Nome_pes"))))
+    End Sub
+
+    ''' <summary>
     ''' A general query whose parameter has a description longer than the 250 characters the parameter's description takes is
     ''' refused naming that limit, and not saved.
     ''' </summary>
