@@ -145,6 +145,22 @@ Public Class ObrasTests
         Assert.Equal({"S31140", "S31141"}, restantes.Rows.Cast(Of DataRow)().Select(Function(r) CStr(r(0))).OrderBy(Function(c) c))
     End Sub
 
+    ''' <summary>
+    ''' A budget service deleted (025 Orcamento, as Orcamento/ExcluirServicoOrcamento deletes one for the signed-in user) takes
+    ''' its own structures and their schedule with it; another service of the same item keeps its own.
+    ''' </summary>
+    <Fact>
+    Public Sub ServicoDoOrcamentoExcluidoLevaSoAsSuasEstruturas()
+        _banco.Executar("INSERT INTO Usuarios (Login_usr, Nome_usr, Status_usr) VALUES ('U21700', 'Ana', 0);
+                         INSERT INTO Orcamento (Empresa_orc, Obra_orc, Cod_orc, Desc_orc) VALUES (21700, 'O2170', 1, 'Torre');
+                         INSERT INTO Planilha (Empresa_pla, Obra_pla, NumOrca_pla, Serv_pla, Item_pla, Qdade_pla) VALUES (21700, 'O2170', 1, 'S21700', '01', 10), (21700, 'O2170', 1, 'S21701', '01', 10);
+                         INSERT INTO EstruturaOrca (Empresa_eo, Obra_eo, NumOrca_eo, Item_eo, Serv_eo, Sequencia_eo, Tipo_eo, Qtde_eo) VALUES (21700, 'O2170', 1, '01', 'S21700', '1', 1, 10), (21700, 'O2170', 1, '01', 'S21701', '1', 1, 10);
+                         INSERT INTO EstruturaOrcaCronograma (Empresa_eoc, Obra_eoc, NumOrca_eoc, Serv_eoc, Item_eoc, Periodo_eoc, Sequencia_eoc, Qtde_eoc) VALUES (21700, 'O2170', 1, 'S21701', '01', '2024-01-01', '1', 4)")
+
+        Assert.Equal("", New Talledex.UAU.Obras.Classes.Orcamento(21700, "O2170", 1, "01", "S21700", "U21700").ExcluirServicoOuItemOrcamento().Mensagem)
+        Assert.Equal("S21701 S21701", _banco.Consultar("SELECT MIN(Serv_eo) + ' ' + MAX(Serv_eoc) FROM EstruturaOrca, EstruturaOrcaCronograma WHERE Empresa_eo = 21700 AND Empresa_eoc = 21700"))
+    End Sub
+
     ''' <summary>GerEmpresas.ConsultarEmpresasDoUsuario: the companies of the user's works, not another user's.</summary>
     <Fact>
     Public Sub EmpresasDoUsuarioSaoAsDasObrasDele()

@@ -1905,8 +1905,8 @@ Public Class Orcamento
             With planilhaCInsOrca
                 ' Each entity carries its own Where; the nested With blocks only group them. For
                 ' an item, structures are matched with Like on the item value. For a service, the
-                ' structure schedule and the structures are matched by item only, and consumption
-                ' rows by item and service.
+                ' structure schedule, the structures and the consumption rows are matched by item
+                ' and service.
                 .Where.Empresa_PlaCIo.Value = empresa
                 .Where.Obra_PlaCIo.Value = obra
                 .Where.NumOrca_PlaCIo.Value = numOrcamento
@@ -1930,6 +1930,7 @@ Public Class Orcamento
                         .Where.Obra_eoc.Value = obra
                         .Where.NumOrca_eoc.Value = numOrcamento
                         .Where.Item_eoc.Value = item
+                        .Where.Serv_eoc.Value = servico
                         .Query.DeleteFromQuery("AND")
                     End With
 
@@ -1939,6 +1940,7 @@ Public Class Orcamento
                         .Where.Obra_eo.Value = obra
                         .Where.NumOrca_eo.Value = numOrcamento
                         .Where.Item_eo.Value = item
+                        .Where.Serv_eo.Value = servico
                         .Query.DeleteFromQuery("AND")
                     End With
 
