@@ -329,6 +329,16 @@ Public Class BoletoServicesTests
         Assert.Contains("não foi localizado", barras("21031", "21039"))
     End Sub
 
+    ''' <summary>A bar code asked with the bank's number as the slips keep it (1) starts with the bank's three digits, 001, and has its check digit fifth, as when asked with 001.</summary>
+    <Fact>
+    Public Sub CodigoDeBarrasDoBancoDeUmDigitoTemOBancoComTresDigitos()
+        Dim barras = Function(banco As String) api.Postar("BoletoServices/ObterCodigoDeBarras",
+            "{""cod_banco"":""" & banco & """,""data_venc"":""2029-11-30"",""valor_nominal"":291.04,""campo_livre"":""0000002910029100000029100""}")
+
+        Assert.Equal(barras("001"), barras("1"))
+        Assert.StartsWith("""0019", barras("1"))
+    End Sub
+
     ''' <summary>The payer's name takes " E Outro(s) " when the slip has more than one holder and the setting asks for it.</summary>
     <Fact>
     Public Sub NomeDoSacadoComOutrosTitulares()

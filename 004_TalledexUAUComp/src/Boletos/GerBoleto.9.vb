@@ -237,7 +237,7 @@ Namespace Boletos
 
             Try
                 'Codigo do banco + Moeda
-                codigoDeBarras = identBanco & codMoeda.ToString()
+                codigoDeBarras = identBanco.PadLeft(3, "0"c) & codMoeda.ToString()
 
                 'Calcula o fator de vencimento
                 If DateDiff(DateInterval.Day, DateSerial(2025, 2, 22), dataVenc.Date) >= 0 Then
@@ -292,8 +292,8 @@ Namespace Boletos
                     auxAux = 1
                 End If
 
-                ' The general check digit goes into position 5, after bank and currency. This
-                ' assumes identBanco has exactly three characters.
+                ' The general check digit goes into position 5, after the bank's three digits and
+                ' the currency.
                 codigoDeBarras = codigoDeBarras.Substring(0, 4) & auxAux.ToString() & codigoDeBarras.Substring(4)
 
                 Return codigoDeBarras
