@@ -343,6 +343,37 @@ Public Class ProcessoPagamentoTests
         Assert.Equal("1 1", api.Executar("SELECT CAST((SELECT COUNT(*) FROM AprovEmissao WHERE Empresa_apv = 26100) AS VARCHAR) + ' ' + CAST(ConfEmissao_Proc AS VARCHAR) FROM Parc_Proc WHERE Empresa_proc = 26100"))
     End Sub
 
+    ''' <summary>An installment's emission approvals are those of its own process and installment, each with who approved it, told as emission.</summary>
+    <Fact>
+    Public Sub AprovacoesDaEmissaoSaoDaPropriaParcela()
+        api.Executar("INSERT INTO AprovEmissao (Empresa_apv, NumProc_apv, NumParc_apv, Obra_apv, Quem_apv, DataAprov_apv) VALUES " &
+                     "(29510, 1, 1, '29510', 'ANA', '2024-06-01'), (29510, 1, 1, '29510', 'BIA', '2024-06-02'), (29510, 1, 2, '29510', 'CAIO', '2024-06-03'), (29510, 2, 1, '29510', 'DINO', '2024-06-04')")
+
+        Dim linhas = JArray.Parse(api.Postar("ProcessoPagamento/RetornarAprovacaoEmissao", "{""empresa"":29510,""obra"":""29510"",""numero_processo"":1,""numero_parcela"":1}"))
+        Assert.Equal({"ANA Emissão", "BIA Emissão"}, linhas.Select(Function(l) $"{l("Quem_apv")} {l("Tipo")}").OrderBy(Function(l) l))
+    End Sub
+
+    ''' <summary>A quotation's simulation approvals are those of its own company and quotation, each with who approved it, told as quotation.</summary>
+    <Fact>
+    Public Sub AprovacoesDaSimulacaoSaoDaPropriaCotacao()
+        api.Executar("INSERT INTO AprovacaoSimulacao (Num_apsim, Empresa_apsim, NumSim_apsim, NumCot_apsim, UsrAprov_apsim, DataAprov_apsim) VALUES " &
+                     "(29511, 29511, 1, 7, 'ANA', '2024-06-01'), (29512, 29511, 1, 8, 'BIA', '2024-06-02'), (29513, 29512, 1, 7, 'CAIO', '2024-06-03')")
+
+        Dim linhas = JArray.Parse(api.Postar("ProcessoPagamento/RetornarAprovacaoSimulacao", "{""empresa"":29511,""numero_cotacao"":7}"))
+        Assert.Equal({"ANA Cotação"}, linhas.Select(Function(l) $"{l("Quem_apv")} {l("Tipo")}"))
+    End Sub
+
+    ''' <summary>A process's details count the comments not deleted that stand under its own number and work in its company.</summary>
+    <Fact>
+    Public Sub DetalhesDoProcessoContamSeusComentarios()
+        api.Executar("INSERT INTO Comentario (NumDoc_Com, User_Com, DataHora_Com, Tipo_Com, UsrLogin_Com, CodGrupo_Com, Empresa_Com, Comentario_Com, Excluido_Com) VALUES " &
+                     "('PROCESSO 3-29514', 'ANA', '2024-05-02', 0, '', '', 29514, 'Ver', 0), ('PROCESSO 3-29514', 'BIA', '2024-05-03', 0, '', '', 29514, 'Pago', 0), " &
+                     "('PROCESSO 3-29514', 'CAIO', '2024-05-04', 0, '', '', 29514, 'Apagado', 1), ('PROCESSO 4-29514', 'ANA', '2024-05-02', 0, '', '', 29514, 'Outro', 0), " &
+                     "('PROCESSO 3-29514', 'DINO', '2024-05-05', 0, '', '', 29515, 'Outra empresa', 0)")
+
+        Assert.Equal("2", api.Postar("ProcessoPagamento/RetornaDetalhesProcesso", "{""codigo_empresa"":29514,""codigo_obra"":""29514"",""numero_processo"":3}"))
+    End Sub
+
     ''' <summary>Gives a user every right in FICHEQUEEMISSAO, the program an approval is checked in for the user it names.</summary>
     Private Sub PermitirAprovar(login As String)
         api.Executar($"INSERT INTO Usuarios (Login_usr, Nome_usr) SELECT '{login}', '{login}' WHERE NOT EXISTS (SELECT 1 FROM Usuarios WHERE Login_usr = '{login}')")
