@@ -311,8 +311,9 @@ Public Class BoletoServicesTests
     End Sub
 
     ''' <summary>
-    ''' A bar code made from bank, due date, value and free field, its due factor counted again from 1000 after 2025-02-22;
-    ''' a slip already kept answers its kept bar code, and one not found is answered as such.
+    ''' A bar code made from bank, due date, value and free field, its due factor counted again from 1000 after 2025-02-22
+    ''' and its bank always three digits (1 as 001); a slip already kept answers its kept bar code, and one not found is
+    ''' answered as such.
     ''' </summary>
     <Fact>
     Public Sub CodigoDeBarrasMontadoOuGuardado()
@@ -325,18 +326,9 @@ Public Class BoletoServicesTests
             "{""cod_banco"":""" & banco & """,""seu_numero"":""" & seuNumero & """,""data_venc"":""2025-03-01"",""valor_nominal"":150.25,""campo_livre"":""0500940144816060680935031""}")
 
         Assert.Equal("""00199100700000150250500940144816060680935031""", barras("001", ""))
+        Assert.Equal("""00199100700000150250500940144816060680935031""", barras("1", ""))
         Assert.Equal("""21031""", barras("21031", "21031"))
         Assert.Contains("não foi localizado", barras("21031", "21039"))
-    End Sub
-
-    ''' <summary>A bar code asked with the bank's number as the slips keep it (1) starts with the bank's three digits, 001, and has its check digit fifth, as when asked with 001.</summary>
-    <Fact>
-    Public Sub CodigoDeBarrasDoBancoDeUmDigitoTemOBancoComTresDigitos()
-        Dim barras = Function(banco As String) api.Postar("BoletoServices/ObterCodigoDeBarras",
-            "{""cod_banco"":""" & banco & """,""data_venc"":""2029-11-30"",""valor_nominal"":291.04,""campo_livre"":""0000002910029100000029100""}")
-
-        Assert.Equal(barras("001"), barras("1"))
-        Assert.StartsWith("""0019", barras("1"))
     End Sub
 
     ''' <summary>The payer's name takes " E Outro(s) " when the slip has more than one holder and the setting asks for it.</summary>

@@ -255,7 +255,8 @@ Public Class QuestionarioTests
 
     ''' <summary>
     ''' The app's questionnaire is refused, and nothing of it saved, when applied after today, and when an option whose
-    ''' observation is mandatory comes with four characters or fewer (spaces, dots and commas not counted).
+    ''' observation is mandatory comes with four characters or fewer (spaces, dots and commas not counted); applied today
+    ''' at a later hour it is saved.
     ''' </summary>
     <Fact>
     Public Sub QuestionarioDoAplicativoRecusadoPorDataFuturaOuObservacaoCurta()
@@ -275,22 +276,8 @@ Public Class QuestionarioTests
         Assert.False(curta.Value(Of Boolean)("Sucesso"))
         Assert.Contains("O campo observação da resposta Ruim, deve ser preenchido com mais de quatro caracteres", curta.Value(Of String)("Mensagem"))
         Assert.Equal(0, CInt(api.Executar("SELECT (SELECT COUNT(*) FROM Questionario WHERE Identificador_Quest = 'Q31770') + (SELECT COUNT(*) FROM RespostasQuest WHERE IdentQuest_Resp = 'Q31770')")))
-    End Sub
-    ''' <summary>The app's questionnaire applied today, at a later hour of the day, is saved: only a day after today is refused.</summary>
-    <Fact>
-    Public Sub QuestionarioDoAplicativoAplicadoHojeComHoraGravado()
-        api.Executar("INSERT INTO Formulario (Num_Form, Descr_Form, AtInat_form, RespObrigat_Form, Anexos_Form) VALUES (29500, 'Vistoria 29500', 0, 0, 0)")
-        api.Executar("INSERT INTO PergFormulario (Num_PergForm, NumForm_PergForm, Descr_PergForm, TipoResp_PergForm, TipoObjeto_PergForm, NumColunas_PergForm, Ordem_PergForm) VALUES (1, 29500, 'Limpeza', 0, 0, 1, 1)")
-        api.Executar("INSERT INTO ValoresResp (Num_ValResp, NumForm_ValResp, NumPerg_ValResp, Resp_ValResp, ComObs_ValResp, Ordem_ValResp, ObsObrigatorio_ValResp, Peso_ValResp, Anexos_ValResp) VALUES (1, 29500, 1, 'Boa', 0, 1, 0, 2, 0)")
-        Dim questionario = JsonConvert.SerializeObject(New With {.Identificador = "Q29500", .NumeroFormulario = 29500, .DataAplicacao = Date.Today.AddHours(23).AddMinutes(59).ToString("yyyy-MM-ddTHH:mm:ss"), .Usuario = "ANA",
-            .Formulario = New With {.NumeroFormulario = 29500, .Perguntas = {New With {.CodigoFormulario = 29500, .NumeroPergunta = 1, .Pergunta = "Limpeza",
-                .TipoResposta = 0, .TipoObjeto = 0, .NumeroColunas = 1, .OrdemPergunta = 1, .Respostas = {New With {.CodigoFormulario = 29500, .NumeroPergunta = 1,
-                    .Identificador = "Q29500", .NumeroValorResposta = 1, .NumeroResposta = 1, .PesoResposta = 2}}}}}})
-
-        Dim resposta = JObject.Parse(api.Postar("Questionario/GravarQuestionarioMOB", JsonConvert.SerializeObject(New With {.Questionario = questionario, .Empresa = 0, .SeNovoQuestionario = True})))
-
-        Assert.True(resposta.Value(Of Boolean)("Sucesso"), resposta.ToString())
-        Assert.Equal(1, CInt(api.Executar("SELECT COUNT(*) FROM Questionario WHERE NumForm_Quest = 29500 AND Identificador_Quest = 'Q29500'")))
+        Assert.True(enviar(Date.Today.AddHours(23).AddMinutes(59).ToString("yyyy-MM-ddTHH:mm:ss"), "Parede trincada").Value(Of Boolean)("Sucesso"))
+        Assert.Equal(1, CInt(api.Executar("SELECT COUNT(*) FROM Questionario WHERE Identificador_Quest = 'Q31770'")))
     End Sub
     ''' <summary>
     ''' An answer stored by ANA on 2024-03-01 and sent again from the mobile app by BIA as a change (not a new questionnaire)
