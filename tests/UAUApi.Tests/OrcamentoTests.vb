@@ -443,6 +443,23 @@ Public Class OrcamentoTests
     End Sub
 
     ''' <summary>
+    ''' Deleting a sequence of a budget service's structure takes that service's structure schedule with it; another service of the
+    ''' same item keeps its own.
+    ''' </summary>
+    <Fact>
+    Public Sub EstruturaExcluidaLevaSoOCronogramaDoSeuServico()
+        api.Executar("INSERT INTO Orcamento (Empresa_orc, Obra_orc, Cod_orc, Desc_orc, Calculado_orc) VALUES (21260, 'O2126', 1, 'Torre', 1)")
+        api.Executar("INSERT INTO Planilha (Empresa_pla, Obra_pla, NumOrca_pla, Serv_pla, Item_pla, Qdade_pla) VALUES (21260, 'O2126', 1, 'S21260', '01', 10), (21260, 'O2126', 1, 'S21261', '01', 10)")
+        api.Executar("INSERT INTO EstruturaOrca (Empresa_eo, Obra_eo, NumOrca_eo, Item_eo, Serv_eo, Sequencia_eo, Tipo_eo, Qtde_eo) VALUES (21260, 'O2126', 1, '01', 'S21260', '1', 1, 10), (21260, 'O2126', 1, '01', 'S21261', '1', 1, 10)")
+        api.Executar("INSERT INTO EstruturaOrcaCronograma (Empresa_eoc, Obra_eoc, NumOrca_eoc, Serv_eoc, Item_eoc, Periodo_eoc, Sequencia_eoc, Qtde_eoc) VALUES (21260, 'O2126', 1, 'S21260', '01', '2024-01-01', '1', 4), (21260, 'O2126', 1, 'S21261', '01', '2024-01-01', '1', 4)")
+
+        api.Postar("Orcamento/ExcluirEstruturaServicoDeOrcamento", "{""EstruturasDeServicoDeOrcamento"":[{""empresa"":21260,""obra"":""O2126"",""numOrcamento"":1," &
+            """item"":""01"",""servico"":""S21260"",""sequencia"":""1""}]}")
+
+        Assert.Equal("1 S21261", CStr(api.Executar("SELECT CAST(COUNT(*) AS VARCHAR(3)) + ' ' + ISNULL(MAX(Serv_eoc), '') FROM EstruturaOrcaCronograma WHERE Empresa_eoc = 21260")))
+    End Sub
+
+    ''' <summary>
     ''' A budget service's structure lines are refused, each with its reason while the others of the request are put in: a sequence
     ''' not of digits and dots, an item of structure not registered, a sequence already there; altering is refused for a level,
     ''' for the values already stored, past the service's quantity and for a sequence not there.

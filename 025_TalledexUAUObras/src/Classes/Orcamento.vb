@@ -2384,14 +2384,15 @@ Public Class Orcamento
         Dim planilhaCronoInfo As PlanilhaCronograma = New PlanilhaCronograma()
 
         Try
-            'Excluir cronograma da estrutura do orçamento por item
+            'Excluir cronograma da estrutura do orçamento por item e serviço
             With estruturaOrcaCronoInfo
-                ' The structure schedule is removed for the whole item, not only for this
-                ' sequence.
+                ' The structure schedule is removed for the whole service of the item, not only
+                ' for this sequence.
                 .Where.Empresa_eoc.Value = empresa
                 .Where.Obra_eoc.Value = obra
                 .Where.NumOrca_eoc.Value = numOrcamento
                 .Where.Item_eoc.Value = item
+                .Where.Serv_eoc.Value = servico
                 .Query.DeleteFromQuery("AND")
             End With
 
