@@ -877,4 +877,51 @@ Public Class ProspectTests
         Assert.Equal({"2 Visitou 24310 Visita 24310 Compra 24310", "1 Ligou 24310 Visita 24310 Compra 24310"},
                      todos.Select(Function(l) $"{l("Num_ppa")} {l("Obs_ppa")} {l("Descr_rlc")} {l("Descr_grlc")}"))
     End Sub
+
+    ''' <summary>A CPF (type 0) or CNPJ (type 1) is valid only when its check digits agree, masked or not: a CPF with its last digit changed is not.</summary>
+    <Fact>
+    Public Sub CpfECnpjValidosSoComDigitosQueConferem()
+        Dim valida = Function(documento As String, tipo As Integer) api.Postar("Prospect/ValidaCPF_CNPJ", "{""cpf_cnpj"":""" & documento & """,""tipo"":" & tipo & "}")
+        Assert.Equal({"true", "false", "true"}, {valida("529.982.247-25", 0), valida("52998224724", 0), valida("11222333000181", 1)})
+    End Sub
+
+    ''' <summary>
+    ''' A field the company made required for prospects (CampoObrigatorio, process 2) fails the custom validation of a prospect
+    ''' that left it empty, named by its description; a prospect that filled it passes.
+    ''' </summary>
+    <Fact>
+    Public Sub ValidacaoCustomizadaRecusaProspectSemCampoObrigatorio()
+        api.Executar("INSERT INTO Prospect (Num_ppt, Nome_ppt, Tipo_ppt, DataCad_ppt, UsrCad_ppt, Email_ppt) VALUES " &
+                     "(29100, 'Construtora Ipê', 1, '2024-05-02', 'ANA', NULL), (29101, 'Construtora Jatobá', 1, '2024-05-02', 'ANA', 'obras29101@exemplo.com.br')")
+        api.Executar("INSERT INTO CampoObrigatorio (Processo_CampoObrig, Tabela_CampoObrig, Campo_CampoObrig, DescricaoCampo_CampoObrig) VALUES (2, 'Prospect', 'Email_ppt', 'E-mail')")
+        Try
+            Dim validar = Function(numero As Integer) JObject.Parse(api.Postar("Prospect/GerenciarValidacoesCustomizadas", "{""codigo_prospect"":" & numero & "}"))
+            Dim semEmail = validar(29100)
+            Assert.Equal("False Dados do prospect" & vbCrLf & "O campo 'E-mail' deve ser preenchido", $"{semEmail("Sucesso")} {semEmail("Mensagem")}")
+            Assert.True(CBool(validar(29101)("Sucesso")))
+        Finally
+            api.Executar("DELETE FROM CampoObrigatorio WHERE Processo_CampoObrig = 2 AND Tabela_CampoObrig = 'Prospect' AND Campo_CampoObrig = 'Email_ppt'")
+        End Try
+    End Sub
+
+    ''' <summary>The filtered list of a responsible's prospects keeps those whose name matches; another responsible's prospect of that name is left out.</summary>
+    <Fact>
+    Public Sub ProspectsFiltradosPeloResponsavelEPeloNome()
+        api.Executar("INSERT INTO CanalComunicacao (Num_Ccm, Descr_Ccm, AtInat_Ccm) VALUES (29110, 'Feira 29110', 0)")
+        api.Executar("INSERT INTO Prospect (Num_ppt, Nome_ppt, Tipo_ppt, DataCad_ppt, UsrCad_ppt, NumCcm_ppt, CodPesRespons_ppt) VALUES " &
+                     "(29111, 'Ana Lopes 29110', 0, '2024-05-02', 'ANA', 29110, 29120), (29112, 'Bia Lopes 29110', 0, '2024-05-02', 'ANA', 29110, 29121), " &
+                     "(29113, 'Caio Reis 29110', 0, '2024-05-02', 'ANA', 29110, 29120)")
+        Dim linhas = JArray.Parse(api.Postar("Prospect/ConsultarProspectComFiltro", "{""numeroOpcao"":0,""numeroVisao"":2,""prospectSemResponsavel"":false," &
+            """codigoResponsavel"":""29120"",""nomePessoa"":""%Lopes 29110%""}"))(0)("Prospect").Skip(1)
+        Assert.Equal({"29111 Ana Lopes 29110"}, linhas.Select(Function(l) $"{l("Num_ppt")} {l("Nome_ppt")}"))
+    End Sub
+
+    ''' <summary>The prospects open to a seller (option 3) are those without a responsible and the seller's own, not another seller's.</summary>
+    <Fact>
+    Public Sub TodosOsProspectsDoVendedorESemResponsavel()
+        api.Executar("INSERT INTO Prospect (Num_ppt, Nome_ppt, Tipo_ppt, DataCad_ppt, UsrCad_ppt, CodPesRespons_ppt) VALUES " &
+                     "(29130, 'Davi Souto', 0, '2024-05-02', 'ANA', NULL), (29132, 'Edu Souto', 0, '2024-05-02', 'ANA', 29131), (29133, 'Fabi Souto', 0, '2024-05-02', 'ANA', 29134)")
+        Dim lista = JArray.Parse(api.Postar("Prospect/ConsultarTodosProspects", "{""enumOpcaoTodos"":3,""codigoVendedor"":29131}"))
+        Assert.Equal({29130, 29132}, lista.Select(Function(p) CInt(p("numeroProspect"))).Where(Function(n) n >= 29130 AndAlso n <= 29134).OrderBy(Function(n) n))
+    End Sub
 End Class
