@@ -924,4 +924,97 @@ Public Class ProspectTests
         Dim lista = JArray.Parse(api.Postar("Prospect/ConsultarTodosProspects", "{""enumOpcaoTodos"":3,""codigoVendedor"":29131}"))
         Assert.Equal({29130, 29132}, lista.Select(Function(p) CInt(p("numeroProspect"))).Where(Function(n) n >= 29130 AndAlso n <= 29134).OrderBy(Function(n) n))
     End Sub
+
+    ''' <summary>
+    ''' People found by phone, stored and asked with or without leading zeros: only those that are a prospect's person, or all when
+    ''' the prospect check is off.
+    ''' </summary>
+    <Fact>
+    Public Sub PessoasPorTelefoneSoAsDeProspectSalvoSemAValidacao()
+        api.Executar("INSERT INTO Pessoas (Cod_pes, Nome_pes, Tipo_pes, Cpf_pes) VALUES (29140, 'Gil Paiva', 0, '52998224725'), (29141, 'Hugo Paiva', 0, NULL)")
+        api.Executar("INSERT INTO PesTel (Pes_tel, Fone_tel, Ddd_tel, Tipo_tel, Principal_tel) VALUES (29140, '32229140', '062', 0, 1), (29141, '32229140', '62', 0, 1)")
+        api.Executar("INSERT INTO Prospect (Num_ppt, Nome_ppt, Tipo_ppt, DataCad_ppt, UsrCad_ppt, CodPes_ppt) VALUES (29140, 'Gil Paiva', 0, '2024-05-02', 'ANA', 29140)")
+        Dim pessoas = Function(valida As String) JArray.Parse(api.Postar("Prospect/ConsultarPessoaPorTelefone", "{""d_d_d"":""62"",""telefone"":""032229140"",""valida_pessoa_prosp"":" & valida & "}"))(0)("Pessoas").Skip(1).Select(Function(p) CStr(p("Cod_pes")))
+        Assert.Equal({"29140"}, pessoas("false"))
+        Assert.Equal({"29140", "29141"}, pessoas("true"))
+    End Sub
+
+    ''' <summary>A person read by code comes back with its phones and, for the prospect screen, its name; an unknown code has an empty name.</summary>
+    <Fact>
+    Public Sub PessoaLidaPeloCodigoComTelefonesENome()
+        api.Executar("INSERT INTO Pessoas (Cod_pes, Nome_pes, Tipo_pes) VALUES (29142, 'Iara Paiva', 0)")
+        api.Executar("INSERT INTO PesTel (Pes_tel, Fone_tel, Ddd_tel, Tipo_tel, Principal_tel) VALUES (29142, '32229142', '62', 0, 1), (29142, '999929142', '62', 2, 0)")
+        Dim dados = JArray.Parse(api.Postar("Prospect/ConsultarPessoasTelefonePorCodigo", "{""cod_pes"":29142}"))
+        Assert.Equal({"Iara Paiva"}, dados(0)("Pessoas").Skip(1).Select(Function(p) CStr(p("Nome_pes"))))
+        Assert.Equal({"32229142", "999929142"}, dados(1)("PesTel").Skip(1).Select(Function(t) CStr(t("Fone_tel"))).OrderBy(Function(t) t))
+        Assert.Equal("""Iara Paiva""", api.Postar("Prospect/RetornarNomePessoa", "{""cod_pes"":29142}"))
+        Assert.Equal("""""", api.Postar("Prospect/RetornarNomePessoa", "{""cod_pes"":29143}"))
+    End Sub
+
+    ''' <summary>
+    ''' A hierarchy's members: a person's own place, or (sub-hierarchy) those directly under them; by level, the members of a position
+    ''' under a superior, by name, another superior's left out.
+    ''' </summary>
+    <Fact>
+    Public Sub IntegrantesDaHierarquiaPorPessoaEPorNivel()
+        api.Executar("INSERT INTO Pessoas (Cod_pes, Nome_pes, Tipo_pes) VALUES (29150, 'Joana Gerente', 0), (29151, 'Tito Vendas', 0), (29152, 'Bruna Vendas', 0), (29153, 'Caio Vendas', 0)")
+        api.Executar("INSERT INTO HierarquiaIntegrante (CodHrq_hqi, CodCargo_hqi, CodPes_hqi, CodPesSuper_hqi) VALUES (29150, 'GER', 29150, NULL), " &
+                     "(29150, 'VEN', 29151, 29150), (29150, 'VEN', 29152, 29150), (29150, 'VEN', 29153, 29154)")
+        Dim porPessoa = Function(pessoa As Integer, abaixo As String) JArray.Parse(api.Postar("Prospect/ConsultarHierarquiaIntegrantePorCodigoPes", "{""cod_pes"":" & pessoa & ",""sub_hierarquia"":" & abaixo & ",""cod_hrq"":29150}"))(0)("HierarquiaIntegrante").Skip(1).Select(Function(h) $"{h("CodPes_hqi")} {h("CodCargo_hqi")}").OrderBy(Function(h) h)
+        Assert.Equal({"29150 GER"}, porPessoa(29150, "false"))
+        Assert.Equal({"29151 VEN", "29152 VEN"}, porPessoa(29150, "true"))
+        Dim nivel = JArray.Parse(api.Postar("Prospect/ConsultarHierarquiaIntegrantePorNivelEstrutura", "{""cod_hierarquia"":29150,""cod_cargo"":""VEN"",""codusuariopes_super"":29150}"))(0)("HierarquiaIntegrante").Skip(1)
+        Assert.Equal({"Bruna Vendas", "Tito Vendas"}, nivel.Select(Function(h) CStr(h("Nome_pes"))))
+    End Sub
+
+    ''' <summary>The prospect's origins: the active communication channels only; the publicity vehicles of the status asked (inactive, or all).</summary>
+    <Fact>
+    Public Sub OrigensCanaisAtivosEVeiculosPeloStatus()
+        api.Executar("INSERT INTO CanalComunicacao (Num_Ccm, Descr_Ccm, AtInat_Ccm) VALUES (29160, 'Rádio 29160', 0), (29161, 'Jornal 29161', 1)")
+        api.Executar("INSERT INTO Divulgacao (Cod_dvg, Descr_dvg, AtInat_dvg) VALUES (29162, 'Outdoor 29162', 0), (29163, 'Panfleto 29163', 1)")
+        Dim canais = JArray.Parse(api.Postar("Prospect/ConsultarCanalDeComunicacao", "{}"))(0)("CanalDeComunicacao").Skip(1).Select(Function(c) CInt(c("Num_Ccm")))
+        Assert.Equal({29160}, canais.Where(Function(c) c >= 29160 AndAlso c <= 29161))
+        Dim veiculos = Function(status As Integer) JArray.Parse(api.Postar("Prospect/ConsultarVeiculoDeDivulgacao", "{""enumat_inat_divulg"":" & status & "}"))(0)("Divulgacao").Skip(1).Select(Function(v) CInt(v("Cod_dvg"))).Where(Function(v) v >= 29162 AndAlso v <= 29163)
+        Assert.Equal({29163}, veiculos(1))
+        Assert.Equal({29162, 29163}, veiculos(2))
+    End Sub
+
+    ''' <summary>The service locations are all listed, active and inactive, by number.</summary>
+    <Fact>
+    Public Sub LocaisDeAtendimentoTodosPeloNumero()
+        api.Executar("INSERT INTO LocalAtendimento (Num_Lca, Descr_Lca, AtInat_Lca) VALUES (29165, 'Stand 29165', 1), (29164, 'Loja 29164', 0)")
+        Dim locais = JArray.Parse(api.Postar("Prospect/ConsultarLocalAtendimento", "{}"))(0)("LocaisAtendimento").Skip(1).Select(Function(l) $"{l("Num_Lca")} {l("Descr_Lca")}")
+        Assert.Equal({"29164 Loja 29164", "29165 Stand 29165"}, locais.Where(Function(l) l.StartsWith("2916")))
+    End Sub
+
+    ''' <summary>A prospect's candidate dependents are the other natural-person prospects not yet linked to it either way.</summary>
+    <Fact>
+    Public Sub CandidatosADependenteSaoProspectsFisicosSemVinculo()
+        api.Executar("INSERT INTO Prospect (Num_ppt, Nome_ppt, Tipo_ppt, DataCad_ppt, UsrCad_ppt) VALUES (29170, 'Leo Dias', 0, '2024-05-02', 'ANA'), " &
+                     "(29171, 'Mia Dias', 0, '2024-05-02', 'ANA'), (29172, 'Nei Dias', 0, '2024-05-02', 'ANA'), (29173, 'Dias Ltda', 1, '2024-05-02', 'ANA'), (29174, 'Olga Dias', 0, '2024-05-02', 'ANA')")
+        api.Executar("INSERT INTO ProspectDependente (NumPpt_Pdep, NumPptDep_Pdep, NumGPar_Pdep) VALUES (29170, 29172, 3), (29174, 29170, 3)")
+        Dim candidatos = JArray.Parse(api.Postar("Prospect/ConsultarDependentesParaProspect", "{""cod_prospect"":29170}"))(0)("Dependentes").Skip(1).Select(Function(p) CInt(p("Num_ppt")))
+        Assert.Equal({29171}, candidatos.Where(Function(p) p >= 29170 AndAlso p <= 29174))
+    End Sub
+
+    ''' <summary>The follow-ups of a relationship by key: one by its number, or all (number 0), highest number first, with the relationship's and group's names.</summary>
+    <Fact>
+    Public Sub AcompanhamentosPelaChaveDoMaiorNumeroAoMenor()
+        api.Executar("INSERT INTO GrupoRelacionamento (Num_grlc, Descr_grlc) VALUES (29180, 'Compra 29180')")
+        api.Executar("INSERT INTO Relacionamento (Num_rlc, Descr_rlc) VALUES (29180, 'Visita 29180')")
+        api.Executar("INSERT INTO ProspectAcomp (NumProsp_ppa, NumGrlc_ppa, NumPgr_ppa, NumRlc_ppa, Num_ppa, Obs_ppa, DataCad_ppa, DataAcomp_ppa) VALUES " &
+                     "(29180, 29180, 1, 29180, 1, 'Ligou', '2024-03-01', '2024-03-09'), (29180, 29180, 1, 29180, 2, 'Visitou', '2024-03-05', '2024-03-05')")
+        Dim acomp = Function(numero As Integer) JArray.Parse(api.Postar("Prospect/ConsultarAcompanhamentoPorChaveOrdenadoPorNumero", "{""num_prosp"":29180,""num_grlc"":29180,""num_pgr"":1,""num_rlc"":29180,""num_acomp"":" & numero & "}"))(0)("ProspectAcomp").Skip(1).Select(Function(a) $"{a("Num_ppa")} {a("Obs_ppa")} {a("Descr_rlc")} {a("Descr_grlc")}")
+        Assert.Equal({"2 Visitou Visita 29180 Compra 29180", "1 Ligou Visita 29180 Compra 29180"}, acomp(0))
+        Assert.Equal({"1 Ligou Visita 29180 Compra 29180"}, acomp(1))
+    End Sub
+
+    ''' <summary>The degrees of kinship are listed, as rows and as code and name.</summary>
+    <Fact>
+    Public Sub GrausDeParentescoListados()
+        api.Executar("INSERT INTO GrauParentesco (Num_Gpar, Descricao_Gpar) SELECT 3, 'Filho' WHERE NOT EXISTS (SELECT 1 FROM GrauParentesco WHERE Num_Gpar = 3)")
+        Dim filho = "3 " & CStr(api.Executar("SELECT Descricao_Gpar FROM GrauParentesco WHERE Num_Gpar = 3"))
+        Assert.Contains(filho, JArray.Parse(api.Postar("Prospect/ConsultarGrauParentesco", "{}"))(0)("Dependentes").Skip(1).Select(Function(g) $"{g("Num_Gpar")} {g("Descricao_Gpar")}"))
+        Assert.Contains(filho, JArray.Parse(api.Postar("Prospect/ListarGrauParentesco", "{}")).Select(Function(g) $"{g("Codigo")} {g("Nome")}"))
+    End Sub
 End Class
