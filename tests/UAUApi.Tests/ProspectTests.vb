@@ -1017,4 +1017,13 @@ Public Class ProspectTests
         Assert.Contains(filho, JArray.Parse(api.Postar("Prospect/ConsultarGrauParentesco", "{}"))(0)("Dependentes").Skip(1).Select(Function(g) $"{g("Num_Gpar")} {g("Descricao_Gpar")}"))
         Assert.Contains(filho, JArray.Parse(api.Postar("Prospect/ListarGrauParentesco", "{}")).Select(Function(g) $"{g("Codigo")} {g("Nome")}"))
     End Sub
+
+    ''' <summary>A degree of kinship read by its code answers its code and name; a code of 0 is not registered.</summary>
+    <Fact>
+    Public Sub GrauDeParentescoLidoPeloCodigo()
+        api.Executar("INSERT INTO GrauParentesco (Num_Gpar, Descricao_Gpar) SELECT 3, 'Filho' WHERE NOT EXISTS (SELECT 1 FROM GrauParentesco WHERE Num_Gpar = 3)")
+        Dim porCodigo = Function(codigo As Integer) JObject.Parse(api.Postar("Prospect/BuscarGrauParentescoPorCodigo", "{""Codigo"":" & codigo & "}"))
+        Assert.Equal("3 " & CStr(api.Executar("SELECT Descricao_Gpar FROM GrauParentesco WHERE Num_Gpar = 3")), $"{porCodigo(3)("Codigo")} {porCodigo(3)("Nome")}")
+        Assert.Equal(" Valor não cadastrado", $"{porCodigo(0)("Codigo")} {porCodigo(0)("Nome")}")
+    End Sub
 End Class

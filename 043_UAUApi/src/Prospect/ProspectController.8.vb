@@ -37,7 +37,6 @@ Namespace Prospect
                 ' CShort throws OverflowException for codes above 32767; in the endpoint this
                 ' escapes as an unhandled exception.
                 grauParentescoDados = objComp.ConsultarGrauParentescoPorChave(CShort(request.Codigo))
-                MetodosGerais.RetornaDataTable(CType(grauParentescoDados.DefaultView, UAUADODB.Recordset), "GrauParentesco")
                 ' EOF means no row for the code; both fields are left empty, which is the signal
                 ' ValidaListaDeDepentendes and PreencherDadosDeDependentes test for.
                 If CType(grauParentescoDados.DefaultView, UAUADODB.RecordsetClass).EOF Then
