@@ -1026,4 +1026,21 @@ Public Class ProspectTests
         Assert.Equal("3 " & CStr(api.Executar("SELECT Descricao_Gpar FROM GrauParentesco WHERE Num_Gpar = 3")), $"{porCodigo(3)("Codigo")} {porCodigo(3)("Nome")}")
         Assert.Equal(" Valor não cadastrado", $"{porCodigo(0)("Codigo")} {porCodigo(0)("Nome")}")
     End Sub
+
+    ''' <summary>
+    ''' A prospect's groups by work: the company and work pairs of the list it has groups on, once each (open groups only, or all);
+    ''' the groups of one company and work, with their names.
+    ''' </summary>
+    <Fact>
+    Public Sub GruposDeRelacionamentoPorEmpresaEObra()
+        api.Executar("INSERT INTO GrupoRelacionamento (Num_grlc, Descr_grlc) VALUES (29190, 'Compra 29190'), (29191, 'Aluguel 29191'), (29192, 'Permuta 29192'), (29193, 'Compra 29193')")
+        api.Executar("INSERT INTO ProspectGrupoRelacionamento (NumProsp_pgr, NumGrlc_pgr, Num_pgr, DataCad_pgr, DataFim_pgr, Empresa_pgr, Obra_pgr) VALUES " &
+                     "(29190, 29190, 1, '2024-01-01', NULL, 29190, 'A2919'), (29190, 29191, 1, '2024-01-01', NULL, 29190, 'A2919'), " &
+                     "(29190, 29192, 1, '2024-01-01', '2024-02-01', 29190, 'B2919'), (29190, 29193, 1, '2024-01-01', NULL, 29191, 'C2919')")
+        Dim pares = Function(visao As Integer) JArray.Parse(api.Postar("Prospect/ConsultarGrupoDeRelacionamentoPorEmpresaObra", "{""empresa_obra"":""29190|A2919,29190|B2919"",""num_prosp"":29190,""enum_visao"":" & visao & "}"))(0)("ProspectGrupoRelacionamento").Skip(1).Select(Function(g) $"{g("Empresa_pgr")} {g("Obra_pgr")}")
+        Assert.Equal({"29190 A2919"}, pares(0))
+        Assert.Equal({"29190 A2919", "29190 B2919"}, pares(2))
+        Dim grupos = JArray.Parse(api.Postar("Prospect/ConsultarGrupoDeRelacionamentoDeUmaEmpresaObra", "{""num_prosp"":29190,""empresa"":29190,""obra"":""A2919"",""enum_visao"":2}"))(0)("ProspectGrupoRelacionamento").Skip(1)
+        Assert.Equal({"29190 Compra 29190", "29191 Aluguel 29191"}, grupos.Select(Function(g) $"{g("NumGrlc_pgr")} {g("Descr_grlc")}"))
+    End Sub
 End Class
