@@ -714,4 +714,63 @@ Public Class PessoasTests
         Dim linhas = JArray.Parse(api.Postar("Pessoas/BuscaRapidaPes", "{""valor"": ""+quintal6701""}"))(0)("Table").Skip(1)
         Assert.Equal({"6701"}, linhas.Select(Function(l) CStr(l("Cod_pes"))))
     End Sub
+
+    ''' <summary>
+    ''' People found by a condition come back once each, a natural person with its individual data and a company with its own, each with
+    ''' all its addresses.
+    ''' </summary>
+    <Fact>
+    Public Sub PessoasPorCondicaoUmaVezCadaComTodosOsEnderecos()
+        api.Executar("INSERT INTO Pessoas (Cod_pes, Nome_pes, Tipo_pes, Cpf_pes) VALUES (29210, 'Vera Campos', 0, '52998224725'), (29211, 'Campos Obras Ltda', 1, '11222333000181')")
+        api.Executar("INSERT INTO PesFis (Cod_pf, Sexo_pf) VALUES (29210, 1)")
+        api.Executar("INSERT INTO PesEndereco (CodPes_pend, Tipo_pend, Endereco_pend, Cidade_pend, UF_pend) VALUES (29210, 0, 'Rua 29210', 'Goiania', 'GO'), " &
+                     "(29210, 1, 'Avenida 29210', 'Anapolis', 'GO'), (29211, 0, 'Rua 29211', 'Goiania', 'GO')")
+        Dim pessoas = JArray.Parse(api.Postar("Pessoas/ConsultarPessoasPorCondicao", "{""condicaoConsultarPessoa"":""cod_pes IN (29210, 29211)""}"))
+        Assert.Equal({"29210 Vera Campos 1 0: Rua 29210|Avenida 29210", "29211 Campos Obras Ltda 0 1: Rua 29211"},
+                     pessoas.Select(Function(p) $"{p("CodigoPessoa")} {p("NomePessoa")} {p("ListaDadosPessoFisica").Count()} {p("ListaDadosPessoaJuridica").Count()}: " &
+                                                String.Join("|", p("ListaDadosPessoaEndereco").Select(Function(e) CStr(e("EnderecoPessoa"))))))
+    End Sub
+
+    ''' <summary>A person read by key comes back with its income, and the LGPD audit logs the read (0) in the API's people context.</summary>
+    <Fact>
+    Public Sub PessoaLidaPelaChaveComRendaEAuditada()
+        api.Executar("INSERT INTO Pessoas (Cod_pes, Nome_pes, Tipo_pes) VALUES (29220, 'Wanda Reis', 0)")
+        api.Executar("INSERT INTO SalarioFunc (CodPes_SalF, Num_SalF, Renda_SalF, Moeda_SalF) VALUES (29220, 1, 4500.5, 'R$')")
+        Dim pessoa = Linhas("Pessoas/ConsultarPessoaPorChave", "{""codigo_pessoa"":29220}").Single()
+        Assert.Equal("Wanda Reis 4500.5 R$", $"{pessoa("Nome_pes")} {CDec(pessoa("Renda")).ToString(Globalization.CultureInfo.InvariantCulture)} {pessoa("Moeda")}")
+        Assert.Equal("0 500", api.Executar("SELECT CAST(Acao_PLog AS VARCHAR) + ' ' + CAST(CodClgpd_Plog AS VARCHAR) FROM PesLogAudit WHERE CodPes_PLog = 29220"))
+    End Sub
+
+    ''' <summary>A person's additional data come back with the name of its profession and its income.</summary>
+    <Fact>
+    Public Sub DadosAdicionaisDaPessoaComProfissaoERenda()
+        api.Executar("INSERT INTO Pessoas (Cod_pes, Nome_pes, Tipo_pes) VALUES (29230, 'Xavier Melo', 0)")
+        api.Executar("INSERT INTO Profissao (Num_pro, Descr_pro, AtInat_pro) VALUES (29230, 'Engenheiro 29230', 0)")
+        api.Executar("INSERT INTO PesFis (Cod_pf, Sexo_pf, NumPro_pf) VALUES (29230, 0, 29230)")
+        api.Executar("INSERT INTO SalarioFunc (CodPes_SalF, Num_SalF, NumCapRH_SalF, Renda_SalF, Moeda_SalF) VALUES (29230, 1, NULL, 8000, 'R$')")
+        Dim dados = Linhas("Pessoas/ConsultarDadosAdicionaisPessoaPorChave", "{""codigo_pessoa"":29230}").Single()
+        Assert.Equal("Engenheiro 29230 8000", $"{dados("Descr_pro")} {CDec(dados("Renda_SalF"))}")
+    End Sub
+
+    ''' <summary>A natural person's individual data by code come back with its income.</summary>
+    <Fact>
+    Public Sub DadosDaPessoaFisicaComRenda()
+        api.Executar("INSERT INTO Pessoas (Cod_pes, Nome_pes, Tipo_pes) VALUES (29240, 'Yara Melo', 0)")
+        api.Executar("INSERT INTO PesFis (Cod_pf, Sexo_pf, Cargo_pf) VALUES (29240, 1, 'Arquiteta')")
+        api.Executar("INSERT INTO SalarioFunc (CodPes_SalF, Num_SalF, Renda_SalF, Moeda_SalF) VALUES (29240, 1, 6100, 'R$')")
+        Dim dados = Linhas("Pessoas/ConsultarDadosPessoaFisicaPorCodigo", "{""codigopessoa_fis"":29240}").Single()
+        Assert.Equal("Arquiteta 6100 R$", $"{dados("Cargo_pf")} {CDec(dados("Renda"))} {dados("Moeda")}")
+    End Sub
+
+    ''' <summary>A person's address of one type by key; the types of its addresses, those with a street only; its phones.</summary>
+    <Fact>
+    Public Sub EnderecoTiposDeEnderecoETelefonesDaPessoa()
+        api.Executar("INSERT INTO Pessoas (Cod_pes, Nome_pes, Tipo_pes) VALUES (29250, 'Zeca Lima', 0)")
+        api.Executar("INSERT INTO PesEndereco (CodPes_pend, Tipo_pend, Endereco_pend, Cidade_pend, UF_pend) VALUES (29250, 0, 'Rua 29250', 'Goiania', 'GO'), " &
+                     "(29250, 1, 'Avenida 29250', 'Anapolis', 'GO'), (29250, 2, NULL, 'Trindade', 'GO')")
+        api.Executar("INSERT INTO PesTel (Pes_tel, Fone_tel, Ddd_tel, Tipo_tel, Principal_tel) VALUES (29250, '32229250', '62', 0, 1)")
+        Assert.Equal({"Avenida 29250 Anapolis"}, Linhas("Pessoas/ConsultarEnderecoPessoasPorChave", "{""codigoPessoa"":29250,""tipoEndereco"":1}").Select(Function(e) $"{e("Endereco_pend")} {e("Cidade_pend")}"))
+        Assert.Equal({0, 1}, Linhas("Pessoas/ConsultarTipoEndereco", "{""codigoPessoa"":29250}").Select(Function(e) CInt(e("Tipo_pend"))).OrderBy(Function(t) t))
+        Assert.Equal({"62 32229250"}, Linhas("Pessoas/ConsultarTelefonePesPorChave", "{""codigoPessoa"":29250}").Select(Function(t) $"{t("Ddd_tel")} {t("Fone_tel")}"))
+    End Sub
 End Class
