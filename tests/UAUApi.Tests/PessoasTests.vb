@@ -773,4 +773,20 @@ Public Class PessoasTests
         Assert.Equal({0, 1}, Linhas("Pessoas/ConsultarTipoEndereco", "{""codigoPessoa"":29250}").Select(Function(e) CInt(e("Tipo_pend"))).OrderBy(Function(t) t))
         Assert.Equal({"62 32229250"}, Linhas("Pessoas/ConsultarTelefonePesPorChave", "{""codigoPessoa"":29250}").Select(Function(t) $"{t("Ddd_tel")} {t("Fone_tel")}"))
     End Sub
+
+    ''' <summary>A client's units of its sales, by its code: the personalized units of a product by their identifiers joined with " | ", another product as not personalized.</summary>
+    <Fact>
+    Public Sub UnidadesDoClientePeloCodigo()
+        api.Executar("INSERT INTO Pessoas (Cod_pes, Nome_pes, Tipo_pes, Cpf_pes) VALUES (29260, 'Alice Prado', 0, '52998224725')")
+        api.Executar("INSERT INTO Empresas (Codigo_emp, Desc_emp) VALUES (29260, 'Incorporadora 29260')")
+        api.Executar("INSERT INTO Obras (Cod_obr, Empresa_obr, Descr_obr) VALUES ('U2926', 29260, 'Residencial 29260')")
+        api.Executar("INSERT INTO Vendas (Empresa_ven, Obra_Ven, Num_Ven, Cliente_Ven, Data_Ven) VALUES (29260, 'U2926', 29260, 29260, '2024-05-02')")
+        api.Executar("INSERT INTO VendaClientes (Empresa_cven, Num_CVen, Obra_CVen, Cliente_CVen, Tipo_Cven) VALUES (29260, 29260, 'U2926', 29260, 0)")
+        api.Executar("INSERT INTO PrdSrv (NumProd_psc, Descricao_psc) VALUES (29260, 'Apartamento 29260'), (29261, 'Garagem 29261')")
+        api.Executar("INSERT INTO ItensVenda (Empresa_itv, NumVend_Itv, Obra_Itv, Produto_Itv, CodPerson_Itv, Qtde_Itv) VALUES (29260, 29260, 'U2926', 29260, 1, 1), (29260, 29260, 'U2926', 29260, 2, 1), (29260, 29260, 'U2926', 29261, -1, 1)")
+        api.Executar("INSERT INTO UnidadePer (Empresa_unid, Prod_unid, NumPer_unid, Obra_unid, Identificador_unid) VALUES (29260, 29260, 1, 'U2926', 'A-101'), (29260, 29260, 2, 'U2926', 'A-102')")
+        Dim unidades = JArray.Parse(api.Postar("Pessoas/ConsultarUnidades", "{""CodigoPessoa"":29260}"))
+        Assert.Equal({"29260 Apartamento 29260 A-101 | A-102", "29261 Garagem 29261 Não Personalizado"},
+                     unidades.Select(Function(u) $"{u("Produto")} {u("DescricaoProduto")} {CStr(u("Identificador")).Trim()}").OrderBy(Function(u) u))
+    End Sub
 End Class
