@@ -22,6 +22,23 @@ Public Class ManutencaoPatrimonioTests
         Assert.Equal(6, CInt(api.Executar("SELECT Status_Pat FROM Patrimonio WHERE Num_Pat = 2004")))
     End Sub
 
+    ''' <summary>A stored maintenance saved again under its number is changed in place; the asset's other maintenance and another asset's maintenance of the same number stay as they were.</summary>
+    <Fact>
+    Public Sub ManutencaoGravadaDeNovoEAlteradaNoLugar()
+        api.Executar("INSERT INTO Patrimonio (Num_Pat, Empresa_Pat, Obra_Pat, CodPat_Pat, Status_Pat) VALUES (25600, 256, 'M2560', 'PAT25600', 6), (25601, 256, 'M2560', 'PAT25601', 6)")
+        api.Executar("INSERT INTO Manutencao (NumPat_Mnt, Num_Mnt, Empresa_Mnt, Obra_Mnt, UsrCad_Mnt, DataCad_Mnt, Status_Mnt, Obs_Mnt) VALUES " &
+            "(25600, 1, 256, 'M2560', 'ANA', '2024-05-02', 0, 'Troca de óleo'), (25600, 2, 256, 'M2560', 'ANA', '2024-05-03', 0, 'Pneus'), (25601, 1, 256, 'M2560', 'ANA', '2024-05-02', 0, 'Freios')")
+
+        Dim texto = api.Postar("ManutencaoPatrimonio/GravarManutencaoPatrimonio", "{""dados_manutencao"":{""Num_Mnt"":1,""NumPat_Mnt"":25600," &
+            """Empresa_Mnt"":256,""Obra_Mnt"":""M2560"",""UsrCad_Mnt"":""ANA"",""DataCad_Mnt"":""2024-05-02"",""DataAprov_mnt"":""2024-05-04"",""DataReceb_Mnt"":""2024-05-04"",""Status_Mnt"":1,""Obs_Mnt"":""Troca de óleo e filtro""}}")
+
+        Assert.True(JObject.Parse(texto).Value(Of Boolean)("Sucesso"))
+        Assert.Equal("Troca de óleo e filtro 1 ANA 2024-05-02", api.Executar("SELECT Obs_Mnt + ' ' + CAST(Status_Mnt AS VARCHAR) + ' ' + UsrCad_Mnt + ' ' + CONVERT(VARCHAR(10), DataCad_Mnt, 120) FROM Manutencao WHERE NumPat_Mnt = 25600 AND Num_Mnt = 1"))
+        Assert.Equal("Pneus 0", api.Executar("SELECT Obs_Mnt + ' ' + CAST(Status_Mnt AS VARCHAR) FROM Manutencao WHERE NumPat_Mnt = 25600 AND Num_Mnt = 2"))
+        Assert.Equal("Freios 0", api.Executar("SELECT Obs_Mnt + ' ' + CAST(Status_Mnt AS VARCHAR) FROM Manutencao WHERE NumPat_Mnt = 25601 AND Num_Mnt = 1"))
+        Assert.Equal(3, CInt(api.Executar("SELECT COUNT(*) FROM Manutencao WHERE NumPat_Mnt IN (25600, 25601)")))
+    End Sub
+
     ''' <summary>
     ''' Saving a maintenance's items inserts them; saving again updates the ones sent and deletes the ones left out.
     ''' </summary>

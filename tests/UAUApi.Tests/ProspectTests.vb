@@ -323,6 +323,25 @@ Public Class ProspectTests
         Assert.Equal(1, CInt(api.Executar("SELECT COUNT(*) FROM ProspectAcomp WHERE NumProsp_ppa = 31930")))
     End Sub
 
+    ''' <summary>
+    ''' A prospect's relationship in a group, altered, takes the forecast, end and type sent; its other relationship in the
+    ''' group and the same relationship in its other group stay as they were.
+    ''' </summary>
+    <Fact>
+    Public Sub AgrupamentoAlteradoSoNaSuaChave()
+        api.Executar("INSERT INTO ProspectAgrupRelacionamento (NumProsp_par, NumGrlc_par, NumPgr_par, NumRlc_par, DataCad_par, UsrCad_par, Tipo_par) VALUES " &
+            "(25620, 25621, 1, 1, '2024-01-01', 'ANA', 0), (25620, 25621, 1, 2, '2024-01-02', 'ANA', 0), (25620, 25621, 2, 1, '2024-01-03', 'ANA', 0)")
+
+        api.Postar("Prospect/AlterarAgrupRelacionamentoDoProspect", "{""num_prosp"":25620,""num_grlc"":25621,""num_pgr"":1,""num_rlc"":1,""data_prev"":""2024-02-15""," &
+            """data_fim"":""2024-03-01"",""tipo"":1,""data_cadastro"":""2024-01-01"",""usuario"":""ANA""}")
+
+        Dim agrupamento = Function(grupo As Integer, relacionamento As Integer) CStr(api.Executar("SELECT ISNULL(CONVERT(VARCHAR(10), DataPrev_par, 120), '-') + ' ' + ISNULL(CONVERT(VARCHAR(10), DataFim_par, 120), '-') + ' ' + " &
+            "CAST(Tipo_par AS VARCHAR) + ' ' + CONVERT(VARCHAR(10), DataCad_par, 120) + ' ' + UsrCad_par FROM ProspectAgrupRelacionamento WHERE NumProsp_par = 25620 AND NumGrlc_par = 25621 AND NumPgr_par = " & grupo & " AND NumRlc_par = " & relacionamento))
+        Assert.Equal("2024-02-15 2024-03-01 1 2024-01-01 ANA", agrupamento(1, 1))
+        Assert.Equal("- - 0 2024-01-02 ANA", agrupamento(1, 2))
+        Assert.Equal("- - 0 2024-01-03 ANA", agrupamento(2, 1))
+    End Sub
+
     ''' <summary>Deleting a prospect's relationship group (group 55001, the prospect's group number 2) deletes the group row and its relationships.</summary>
     <Fact>
     Public Sub GrupoDeRelacionamentoDoProspectExcluido()

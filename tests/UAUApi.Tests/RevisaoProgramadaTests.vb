@@ -137,6 +137,34 @@ Public Class RevisaoProgramadaTests
         Assert.Equal({"F22400 Filtro 22400 Litro Motores 22400"}, itens(2))
     End Sub
 
+    ''' <summary>
+    ''' A stored programmed revision saved again under its number is changed in place, its status checked against its own
+    ''' stored status: the scheduled one may be approved, the asset's other one, not yet scheduled, may not; the rest stay.
+    ''' </summary>
+    <Fact>
+    Public Sub RevisaoGravadaDeNovoEAlteradaNoLugar()
+        For Each comando In {
+            "INSERT INTO InsumosGeral (Cod_ins, Descr_ins) VALUES ('I25610', 'Caminhao')",
+            "INSERT INTO RevisaoGeral (Codigo_RevGer, Descricao_RevGer) VALUES (25610, 'Troca de oleo')",
+            "INSERT INTO Patrimonio (Num_Pat, Empresa_Pat, Obra_Pat, CodIns_Pat, CodPat_Pat, Status_Pat) VALUES (25610, 256, '25610', 'I25610', 'CAM-256', 0), (25611, 256, '25610', 'I25610', 'CAM-257', 0)",
+            "INSERT INTO Equipamento (NumPat_Equ, Placa_Equ) VALUES (25610, 'ABC2561'), (25611, 'ABC2562')"}
+            api.Executar(comando)
+        Next
+        api.Executar("INSERT INTO RevisaoProgramada (NumPat_RevProg, CodRevPat_RevProg, Num_RevProg, Programacao_RevProg, Status_RevProg, DataInicio_RevProg, DataPrevista_RevProg) VALUES " &
+            "(25610, 25610, 1, 0, 1, '2024-06-01', '2024-06-01'), (25610, 25610, 2, 0, 0, NULL, '2024-06-02'), (25611, 25610, 1, 0, 0, NULL, '2024-06-03')")
+        Dim gravar = Function(numero As Integer) JObject.Parse(api.Postar("RevisaoProgramada/GravarDadosRevisaoProgramada", "{""dadosrevisao_programada"":{""numpat_revprog"":25610,""codrevpat_revprog"":25610," &
+            """num_revprog"":" & numero & ",""programacao_revprog"":0,""status_revprog"":2,""datainicio_revprog"":""2024-06-01"",""dataprevista_revprog"":""2024-07-01"",""dataalt_revprog"":""2024-05-01"",""usralt_revprog"":""ANA""}}")).Value(Of Boolean)("Sucesso")
+        Dim revisao = Function(patrimonio As Integer, numero As Integer) CStr(api.Executar("SELECT CAST(Status_RevProg AS VARCHAR) + ' ' + CONVERT(VARCHAR(10), DataPrevista_RevProg, 120) FROM RevisaoProgramada " &
+            "WHERE NumPat_RevProg = " & patrimonio & " AND CodRevPat_RevProg = 25610 AND Num_RevProg = " & numero))
+
+        Assert.True(gravar(1))
+        Assert.False(gravar(2))
+
+        Assert.Equal("2 2024-07-01", revisao(25610, 1))
+        Assert.Equal("0 2024-06-02", revisao(25610, 2))
+        Assert.Equal("0 2024-06-03", revisao(25611, 1))
+    End Sub
+
     ''' <summary>A new programmed revision may not be saved approved (2) straight away, even beside another revision of the asset already scheduled.</summary>
     <Fact>
     Public Sub NovaRevisaoNaoNasceAprovada()
