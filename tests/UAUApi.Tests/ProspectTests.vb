@@ -876,6 +876,26 @@ Public Class ProspectTests
     End Sub
 
     ''' <summary>
+    ''' A stored follow-up saved again under its number (GravarAcompanhamentoDoProspect, number 1) is changed in place, its creator
+    ''' and creation date kept; the relationship's other follow-up and the same number in the prospect's other group stay as they were.
+    ''' </summary>
+    <Fact>
+    Public Sub AcompanhamentoGravadoDeNovoEAlteradoNoLugar()
+        api.Executar("INSERT INTO ProspectAcomp (NumProsp_ppa, NumGrlc_ppa, NumPgr_ppa, NumRlc_ppa, Num_ppa, Obs_ppa, UsrCad_ppa, DataCad_ppa, DataAcomp_ppa) VALUES " &
+            "(25630, 25630, 1, 1, 1, 'Ligou', 'ANA', '2024-03-01', '2024-03-01'), (25630, 25630, 1, 1, 2, 'Visitou', 'ANA', '2024-03-02', '2024-03-02'), (25630, 25630, 2, 1, 1, 'Escreveu', 'ANA', '2024-03-03', '2024-03-03')")
+
+        api.Postar("Prospect/GravarAcompanhamentoDoProspect", "{""num_acomp"":1,""num_pgr"":1,""num_grlc"":25630,""num_rlc"":1,""num_prosp"":25630,""usr_cad"":""ANA""," &
+                   """data_cadastro"":""2024-03-01"",""data_acomp"":""2024-03-09"",""obs_acomp"":""Ligou de novo""}")
+
+        Dim acompanhamento = Function(grupo As Integer, numero As Integer) CStr(api.Executar("SELECT Obs_ppa + ' ' + UsrCad_ppa + ' ' + CONVERT(VARCHAR(10), DataCad_ppa, 120) + ' ' + CONVERT(VARCHAR(10), DataAcomp_ppa, 120) " &
+            "FROM ProspectAcomp WHERE NumProsp_ppa = 25630 AND NumGrlc_ppa = 25630 AND NumPgr_ppa = " & grupo & " AND NumRlc_ppa = 1 AND Num_ppa = " & numero))
+        Assert.Equal("Ligou de novo ANA 2024-03-01 2024-03-09", acompanhamento(1, 1))
+        Assert.Equal("Visitou ANA 2024-03-02 2024-03-02", acompanhamento(1, 2))
+        Assert.Equal("Escreveu ANA 2024-03-03 2024-03-03", acompanhamento(2, 1))
+        Assert.Equal(3, CInt(api.Executar("SELECT COUNT(*) FROM ProspectAcomp WHERE NumProsp_ppa = 25630")))
+    End Sub
+
+    ''' <summary>
     ''' Two follow-ups saved for one relationship of a prospect's group (GravarAcompanhamentoDoProspect, number 0: new ones) get numbers
     ''' 1 and 2: ConsultarAcompanhamentoPorChave reads the second by its key with its text and dates, and
     ''' ConsultarTodosAcompanhamentosPorProspGrupoRelacionamento lists both, newest first, with the relationship's and the group's names.

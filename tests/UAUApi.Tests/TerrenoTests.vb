@@ -174,6 +174,28 @@ Public Class TerrenoTests
         Assert.Equal(0, CInt(api.Executar("SELECT COUNT(*) FROM OfertaTerreno WHERE CodTerr_Of = 'T50050'")))
     End Sub
 
+    ''' <summary>
+    ''' A stored plot saved again under its code is changed in place: its description and areas are the ones sent, its saldo and
+    ''' VGV computed again, its boundary points replaced, and who created it and when kept; another plot stays as it was.
+    ''' </summary>
+    <Fact>
+    Public Sub TerrenoGravadoDeNovoEAlteradoNoLugar()
+        api.Permitir("VBTERRENO")
+        api.Executar("INSERT INTO Terreno (Codigo_Terr, Descricao_Terr, Area_Terr, AreaSaldo_Terr, UsrCad_Terr, DataCad_Terr) VALUES " &
+            "('T25640', 'Gleba 25640', 1000, 1000, 'ANA', '2024-01-01'), ('T25641', 'Gleba 25641', 2000, 2000, 'ANA', '2024-01-02')")
+        api.Executar("INSERT INTO CoordenadasTerreno (Codigo_CoorTerr, NumSeq_CoorTerr, Latitude_CoorTerr, Longitude_CoorTerr) VALUES ('T25640', 1, '-16.1', '-49.1'), ('T25641', 1, '-16.3', '-49.3')")
+
+        Assert.Equal("""T25640""", api.Postar("Terreno/GravarTerreno", "{""login_usuario"":"""",""cod_terreno"":""T25640"",""desc_terreno"":""Gleba nova 25640"",""descdetalhada_terreno"":""Perto do rio""," &
+            """area_total"":3000,""area_app"":500,""qtde_lote"":10,""valormedio_lote"":20000,""coordenadas"":[[""-17.2"",""-50.2""],[""-17.3"",""-50.3""]]}"))
+
+        Assert.Equal("Gleba nova 25640 2500 200000 ANA 2024-01-01", CStr(api.Executar("SELECT Descricao_Terr + ' ' + CAST(CAST(AreaSaldo_Terr AS INT) AS VARCHAR(10)) + ' ' + CAST(CAST(ValorVGV_Terr AS INT) AS VARCHAR(10)) + ' ' + " &
+            "UsrCad_Terr + ' ' + CONVERT(VARCHAR(10), DataCad_Terr, 120) FROM Terreno WHERE Codigo_Terr = 'T25640'")))
+        Assert.Equal(2, CInt(api.Executar("SELECT COUNT(*) FROM CoordenadasTerreno WHERE Codigo_CoorTerr = 'T25640' AND Latitude_CoorTerr IN ('-17.2', '-17.3')")))
+        Assert.Equal(0, CInt(api.Executar("SELECT COUNT(*) FROM CoordenadasTerreno WHERE Codigo_CoorTerr = 'T25640' AND Latitude_CoorTerr = '-16.1'")))
+        Assert.Equal("Gleba 25641 2000 ANA -16.3", CStr(api.Executar("SELECT Descricao_Terr + ' ' + CAST(CAST(AreaSaldo_Terr AS INT) AS VARCHAR(10)) + ' ' + UsrCad_Terr + ' ' + " &
+            "(SELECT Latitude_CoorTerr FROM CoordenadasTerreno WHERE Codigo_CoorTerr = 'T25641') FROM Terreno WHERE Codigo_Terr = 'T25641'")))
+    End Sub
+
     ''' <summary>A plot saved again by a user who may not alter plots keeps its boundary points, as it keeps its other data.</summary>
     <Fact>
     Public Sub TerrenoSemPermissaoDeAlteracaoMantemSuasCoordenadas()
