@@ -40,6 +40,37 @@ Public Class ManutencaoPatrimonioTests
     End Sub
 
     ''' <summary>
+    ''' A stored maintenance saved again as concluded (2) closes the programmed revision it came from (4) when the revision's
+    ''' return odometer is given; one whose revision has none is refused and it and its revision stay open.
+    ''' </summary>
+    <Fact>
+    Public Sub ManutencaoConcluidaFechaARevisaoDeOrigemSoComHodometro()
+        For Each comando In {
+            "INSERT INTO InsumosGeral (Cod_ins, Descr_ins) VALUES ('I25660', 'Oleo')",
+            "INSERT INTO UnidInsumoGeral (CodIns_UnIns, CodUn_UnIns, Padrao_UnIns) VALUES ('I25660', 'L', 1)",
+            "INSERT INTO RevisaoGeral (Codigo_RevGer, Descricao_RevGer) VALUES (25660, 'Troca de oleo')",
+            "INSERT INTO Patrimonio (Num_Pat, Empresa_Pat, Obra_Pat, CodIns_Pat, CodPat_Pat, Status_Pat) VALUES (25660, 256, 'M2566', 'I25660', 'CAM-2566', 6)",
+            "INSERT INTO Equipamento (NumPat_Equ, Placa_Equ) VALUES (25660, 'ABC2566')",
+            "INSERT INTO RevisaoProgramada (NumPat_RevProg, CodRevPat_RevProg, Num_RevProg, Programacao_RevProg, Status_RevProg, HodometroRetorno_RevProg, DataAlt_RevProg, UsrAlt_RevProg) VALUES (25660, 25660, 1, 0, 3, 12000, '2024-05-02', 'ANA'), (25660, 25660, 2, 0, 3, NULL, '2024-05-02', 'ANA')",
+            "INSERT INTO Manutencao (NumPat_Mnt, Num_Mnt, Empresa_Mnt, Obra_Mnt, UsrCad_Mnt, DataCad_Mnt, Status_Mnt, Obs_Mnt) VALUES (25660, 1, 256, 'M2566', 'ANA', '2024-05-02', 1, 'Revisao 1'), (25660, 2, 256, 'M2566', 'ANA', '2024-05-03', 1, 'Revisao 2')",
+            "INSERT INTO ItensManut (NumMnt_ItensMnt, NumPat_ItensMnt, Num_ItensMnt, CodIns_ItensMnt, Qtde_ItensMnt, CodRevGer_ItensMnt, NumRevProg_ItensMnt, NumPatRevProg_ItensMnt) VALUES " &
+                "(1, 25660, 1, 'I25660', 1, 25660, 1, 25660), (2, 25660, 1, 'I25660', 1, 25660, 2, 25660)"}
+            api.Executar(comando)
+        Next
+        Dim concluir = Function(numero As Integer) JObject.Parse(api.Postar("ManutencaoPatrimonio/GravarManutencaoPatrimonio", "{""dados_manutencao"":{""Num_Mnt"":" & numero & ",""NumPat_Mnt"":25660," &
+            """Empresa_Mnt"":256,""Obra_Mnt"":""M2566"",""UsrCad_Mnt"":""ANA"",""DataCad_Mnt"":""2024-05-02"",""DataAprov_mnt"":""2024-05-04"",""DataReceb_Mnt"":""2024-05-04"",""Status_Mnt"":2,""Obs_Mnt"":""Revisao " & numero & """}}"))
+        Dim estado = Function(numero As Integer) CStr(api.Executar("SELECT CAST(Status_Mnt AS VARCHAR) + ' ' + CAST((SELECT Status_RevProg FROM RevisaoProgramada WHERE NumPat_RevProg = 25660 AND CodRevPat_RevProg = 25660 AND Num_RevProg = " & numero & ") AS VARCHAR) " &
+            "FROM Manutencao WHERE NumPat_Mnt = 25660 AND Num_Mnt = " & numero))
+
+        Assert.True(concluir(1).Value(Of Boolean)("Sucesso"))
+        Assert.Contains("hodômetro de término", concluir(2).ToString())
+
+        Assert.Equal("2 4", estado(1))
+        Assert.Equal("1 3", estado(2))
+        Assert.Equal(6, CInt(api.Executar("SELECT Status_Pat FROM Patrimonio WHERE Num_Pat = 25660")))
+    End Sub
+
+    ''' <summary>
     ''' Saving a maintenance's items inserts them; saving again updates the ones sent and deletes the ones left out.
     ''' </summary>
     <Fact>
