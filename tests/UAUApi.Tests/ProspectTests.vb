@@ -413,6 +413,17 @@ Public Class ProspectTests
         Assert.Equal(2, CInt(api.Executar("SELECT Sexo_ppf FROM ProspectFis WHERE NumPpt_ppf = 65200")))
     End Sub
 
+    ''' <summary>The additional data saved again for a prospect take the place of its stored ones, in one row; another prospect's stay.</summary>
+    <Fact>
+    Public Sub DadosAdicionaisGravadosDeNovoSubstituemOsDoProspect()
+        api.Executar("INSERT INTO ProspectFis (NumPpt_ppf, Sexo_ppf) VALUES (25670, 1), (25671, 1)")
+
+        api.Postar("Prospect/GravarDadosAdicionais", "{""prospectfis_info"": {""numeroProspect"": 25670, ""sexo"": 2}, ""atualizar_pessoas"": false, ""usuario_logado"": ""ana""}")
+
+        Assert.Equal("2 1", CStr(api.Executar("SELECT CAST(Sexo_ppf AS VARCHAR) + ' ' + CAST((SELECT COUNT(*) FROM ProspectFis WHERE NumPpt_ppf = 25670) AS VARCHAR) FROM ProspectFis WHERE NumPpt_ppf = 25670")))
+        Assert.Equal(1, CInt(api.Executar("SELECT Sexo_ppf FROM ProspectFis WHERE NumPpt_ppf = 25671")))
+    End Sub
+
     ''' <summary>A phone held by another person is told apart (OutraPessoa, 3) when the request names the prospect's own person.</summary>
     <Fact>
     Public Sub TelefoneDeOutraPessoaEApontadoComAPessoaDoProspect()
