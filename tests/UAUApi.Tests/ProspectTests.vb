@@ -60,6 +60,19 @@ Public Class ProspectTests
         Assert.Equal("false", api.Postar("Prospect/ExisteDocumentoCadastrado", "{""cod_prospect"": 10060, ""tipo_doc"": 1}"))
     End Sub
 
+    ''' <summary>A prospect's document altered changes only the one of its type: the prospect's other document and another prospect's of the same type stay.</summary>
+    <Fact>
+    Public Sub DocumentoAlteradoSoNoSeuTipo()
+        api.Executar("INSERT INTO ProspectDoc (NumPpt_ppd, Tipo_ppd, Registro_ppd) VALUES (25680, 1, 'GO-1'), (25680, 2, 'CNH-1'), (25681, 1, 'SP-1')")
+
+        api.Postar("Prospect/AlterarDocumentoProspect", "{""prospectdoc_info"": {""numProspect"": 25680, ""tipoProspect"": 1, ""registro"": ""GO-2"", " &
+                   """orgaoEmissor"": ""SSP"", ""usuarioAlterou"": ""ana""}, ""atualizadocumento_pessoas"": false, ""usuario_logado"": ""ana""}")
+
+        Assert.Equal("GO-2", api.Executar("SELECT Registro_ppd FROM ProspectDoc WHERE NumPpt_ppd = 25680 AND Tipo_ppd = 1"))
+        Assert.Equal("CNH-1", api.Executar("SELECT Registro_ppd FROM ProspectDoc WHERE NumPpt_ppd = 25680 AND Tipo_ppd = 2"))
+        Assert.Equal("SP-1", api.Executar("SELECT Registro_ppd FROM ProspectDoc WHERE NumPpt_ppd = 25681 AND Tipo_ppd = 1"))
+    End Sub
+
     ''' <summary>
     ''' A spouse (kinship 1) is saved as a dependent both ways (the link then exists), the prospect's row is changed, and
     ''' deleting it deletes both.
@@ -310,6 +323,24 @@ Public Class ProspectTests
 
         Assert.Equal(2, CInt(api.Executar("SELECT COUNT(*) FROM ProspectDoc WHERE NumPpt_ppd IN (31870, 31871)")))
         Assert.Equal("31870 GO-31870 SSP", CStr(api.Executar("SELECT CAST(CodPes_Doc AS VARCHAR) + ' ' + Registro_Doc + ' ' + OrgaoEmissor_Doc FROM PessoasDoc WHERE Tipo_Doc = 1 AND Registro_Doc LIKE 'GO-3187_'")))
+    End Sub
+
+    ''' <summary>
+    ''' A prospect's document altered with the person's documents kept in step changes the person's stored document of that
+    ''' type in place, in one row; the person's document of another type stays.
+    ''' </summary>
+    <Fact>
+    Public Sub DocumentoAlteradoAlteraODaPessoaVinculadaNoLugar()
+        api.Executar("INSERT INTO Pessoas (Cod_pes, Nome_pes, Tipo_pes) VALUES (25690, 'Ivo Prado', 0)")
+        api.Executar("INSERT INTO Prospect (Num_ppt, Nome_ppt, Tipo_ppt, DataCad_ppt, UsrCad_ppt, CodPes_ppt) VALUES (25690, 'Ivo Prado', 0, '2024-05-02', 'ANA', 25690)")
+        api.Executar("INSERT INTO ProspectDoc (NumPpt_ppd, Tipo_ppd, Registro_ppd, OrgaoEmissor_ppd) VALUES (25690, 1, 'GO-1', 'SSP')")
+        api.Executar("INSERT INTO PessoasDoc (CodPes_Doc, Tipo_Doc, Registro_Doc, OrgaoEmissor_Doc) VALUES (25690, 1, 'GO-1', 'SSP'), (25690, 4, 'CNH-1', 'DETRAN')")
+
+        api.Postar("Prospect/AlterarDocumentoProspect", "{""prospectdoc_info"": {""numProspect"": 25690, ""tipoProspect"": 1, ""registro"": ""GO-2"", " &
+                   """orgaoEmissor"": ""PC"", ""usuarioAlterou"": ""ana""}, ""atualizadocumento_pessoas"": true, ""usuario_logado"": ""ana""}")
+
+        Assert.Equal("GO-2 PC 1", CStr(api.Executar("SELECT MIN(Registro_Doc) + ' ' + MIN(OrgaoEmissor_Doc) + ' ' + CAST(COUNT(*) AS VARCHAR) FROM PessoasDoc WHERE CodPes_Doc = 25690 AND Tipo_Doc = 1")))
+        Assert.Equal("CNH-1 DETRAN", CStr(api.Executar("SELECT Registro_Doc + ' ' + OrgaoEmissor_Doc FROM PessoasDoc WHERE CodPes_Doc = 25690 AND Tipo_Doc = 4")))
     End Sub
 
     ''' <summary>A follow-up in an open group but a closed relationship (one with an end date) is not deleted (RelacionamentoFechado).</summary>
