@@ -343,6 +343,29 @@ Public Class ProspectTests
         Assert.Equal("CNH-1 DETRAN", CStr(api.Executar("SELECT Registro_Doc + ' ' + OrgaoEmissor_Doc FROM PessoasDoc WHERE CodPes_Doc = 25690 AND Tipo_Doc = 4")))
     End Sub
 
+    ''' <summary>
+    ''' A prospect's dependent altered with the persons' dependents kept in step changes the persons' stored link in place: made
+    ''' a spouse (kinship 1) it is written both ways, and made a child again the other way is taken out.
+    ''' </summary>
+    <Fact>
+    Public Sub DependenteAlteradoAlteraODaPessoaVinculadaNoLugar()
+        api.Executar("INSERT INTO Pessoas (Cod_pes, Nome_pes, Tipo_pes) VALUES (25700, 'Lia Prado', 0), (25701, 'Leo Prado', 0)")
+        api.Executar("INSERT INTO Prospect (Num_ppt, Nome_ppt, Tipo_ppt, DataCad_ppt, UsrCad_ppt, CodPes_ppt) VALUES (25700, 'Lia Prado', 0, '2024-05-02', 'ANA', 25700), (25701, 'Leo Prado', 0, '2024-05-02', 'ANA', 25701)")
+        api.Executar("INSERT INTO ProspectDependente (NumPpt_Pdep, NumPptDep_Pdep, NumGPar_Pdep, Cartorio_Pdep, UsrCad_Pdep, DataCad_Pdep) VALUES (25700, 25701, 2, 'A', 'ana', '2024-05-01')")
+        api.Executar("INSERT INTO Dependente (CodFunc_Dep, CodDepCad_Dep, NumGPar_Dep, CartorioNasc_Dep, UsrAlt_Dep, DataAlt_Dep) VALUES (25700, 25701, 2, 'A', 'ana', '2024-05-01')")
+        Dim alterar = Sub(grau As Integer) api.Postar("Prospect/AlterarDependenteProspect", "{""prospectdependente_info"": {""numProspect"": 25700, ""numDependente"": 25701, " &
+            """cartorio"": ""B"", ""usuarioCadastrou"": ""ana"", ""codGrauParentesco"": " & grau & ", ""dataCadastro"": ""2024-05-01""}, ""atualizadependente_pessoas"": true, ""usuario_logado"": ""ana""}")
+        Dim vinculos = Function() CStr(api.Executar("SELECT CAST(COUNT(*) AS VARCHAR) + ' ' + CAST(MIN(NumGPar_Dep) AS VARCHAR) + ' ' + " &
+            "ISNULL((SELECT CartorioNasc_Dep FROM Dependente WHERE CodFunc_Dep = 25700 AND CodDepCad_Dep = 25701), '-') FROM Dependente WHERE CodFunc_Dep IN (25700, 25701)"))
+
+        alterar(1)
+        Assert.Equal("2 1 B", vinculos())
+        Assert.Equal(1, CInt(api.Executar("SELECT COUNT(*) FROM Dependente WHERE CodFunc_Dep = 25701 AND CodDepCad_Dep = 25700")))
+
+        alterar(2)
+        Assert.Equal("1 2 B", vinculos())
+    End Sub
+
     ''' <summary>A follow-up in an open group but a closed relationship (one with an end date) is not deleted (RelacionamentoFechado).</summary>
     <Fact>
     Public Sub AcompanhamentoDeRelacionamentoFechadoNaoEExcluido()
