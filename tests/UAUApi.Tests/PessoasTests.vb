@@ -132,6 +132,24 @@ Public Class PessoasTests
         Assert.Equal(0, CInt(api.Executar("SELECT COUNT(*) FROM UsuarioPendenteUauWeb WHERE CodPes_upweb = 10050")))
     End Sub
 
+    ''' <summary>
+    ''' A pending web sign-up saved again under its person and login is changed in place, its new password ciphered as a new
+    ''' sign-up's would be and its request date the new one; the person's sign-up under another login stays.
+    ''' </summary>
+    <Fact>
+    Public Sub CadastroPendenteGravadoDeNovoEAlteradoNoLugar()
+        api.Executar("INSERT INTO UsuarioPendenteUauWeb (CodPes_upweb, Login_upweb, Senha_upweb, DataSolicCad_upweb) VALUES (25710, 'lia25710', 'X', '2024-06-01'), (25710, 'lia25711', 'Y', '2024-06-01')")
+        Dim gravar = Sub(pessoa As Integer, login As String) api.Postar("Pessoas/GravarUsuarioPendenteUauWeb",
+            "{""info"":{""codpes_upweb"":" & pessoa & ",""login_upweb"":""" & login & """,""senha_upweb"":""654321"",""datasoliccad_upweb"":""2024-07-01""}}")
+
+        gravar(25710, "lia25710")
+        gravar(25712, "lia25712")
+
+        Assert.Equal("1 2024-07-01", CStr(api.Executar("SELECT CAST(COUNT(*) AS VARCHAR) + ' ' + CONVERT(VARCHAR(10), MAX(DataSolicCad_upweb), 120) FROM UsuarioPendenteUauWeb WHERE CodPes_upweb = 25710 AND Login_upweb = 'lia25710'")))
+        Assert.Equal(api.Executar("SELECT Senha_upweb FROM UsuarioPendenteUauWeb WHERE CodPes_upweb = 25712"), api.Executar("SELECT Senha_upweb FROM UsuarioPendenteUauWeb WHERE CodPes_upweb = 25710 AND Login_upweb = 'lia25710'"))
+        Assert.Equal("Y 2024-06-01", CStr(api.Executar("SELECT Senha_upweb + ' ' + CONVERT(VARCHAR(10), DataSolicCad_upweb, 120) FROM UsuarioPendenteUauWeb WHERE CodPes_upweb = 25710 AND Login_upweb = 'lia25711'")))
+    End Sub
+
     ''' <summary>A person's portal access takes the login, e-mail and ciphered password given; a password not of six characters is refused.</summary>
     <Fact>
     Public Sub AcessoAoPortalDaPessoaEAlteradoESenhaForaDoTamanhoERecusada()
