@@ -654,6 +654,31 @@ Public Class ProspectTests
         Assert.Equal(2L, CLng(api.Executar("SELECT COUNT(*) FROM ProspectInteresseBairro WHERE NumPpt_pib = 53000")))
     End Sub
 
+    ''' <summary>
+    ''' A stored prospect saved again under its number is changed in place: its name is the one sent, its phones the ones sent,
+    ''' and who registered it and when are kept whatever the request says; another prospect's phone stays.
+    ''' </summary>
+    <Fact>
+    Public Sub ProspectGravadoDeNovoEAlteradoNoLugar()
+        api.Permitir("CRPROSPECT")
+        For Each comando In {
+            "INSERT INTO CanalComunicacao (Num_Ccm, Descr_Ccm, AtInat_Ccm) VALUES (25730, 'Site', 0)",
+            "INSERT INTO Prospect (Num_ppt, Nome_ppt, Tipo_ppt, DataCad_ppt, UsrCad_ppt, NumCcm_ppt, CPF_ppt) VALUES (25730, 'Rosa Dias', 0, '2024-05-02', 'ANA', 25730, '25730257309'), " &
+                "(25731, 'Rui Dias', 0, '2024-05-02', 'ANA', 25730, NULL)",
+            "INSERT INTO ProspectTel (NumProsp_ptl, DDD_ptl, Fone_ptl, Tipo_ptl, Principal_ptl) VALUES (25730, '62', '32225730', 0, 1), (25731, '62', '32225731', 0, 1)"}
+            api.Executar(comando)
+        Next
+
+        Assert.Equal("25730", api.Postar("Prospect/GravarProspect", JsonConvert.SerializeObject(New With {
+            .prospect = New With {.numeroProspect = 25730, .nomeProspect = "Rosa Dias Lima", .naturezaJuridica = 0, .cpfCnpj = "25730257309", .canalComunicacao = 25730,
+                .dataCadastro = "2024-06-01", .usuarioCadastro = "OUTRO"},
+            .prospectTelefones = {New With {.ddd = "62", .telefone = "32225739", .tipoTelefone = 0, .principal = True}}})))
+
+        Assert.Equal("Rosa Dias Lima ANA 2024-05-02", CStr(api.Executar("SELECT Nome_ppt + ' ' + UsrCad_ppt + ' ' + CONVERT(VARCHAR(10), DataCad_ppt, 120) FROM Prospect WHERE Num_ppt = 25730")))
+        Assert.Equal("32225739 1", CStr(api.Executar("SELECT MAX(Fone_ptl) + ' ' + CAST(COUNT(*) AS VARCHAR) FROM ProspectTel WHERE NumProsp_ptl = 25730")))
+        Assert.Equal("32225731", CStr(api.Executar("SELECT Fone_ptl FROM ProspectTel WHERE NumProsp_ptl = 25731")))
+    End Sub
+
     ''' <summary>A prospect saved with its linked person updated (atualizarPessoas) comments on the person the address it had before and the one it takes.</summary>
     <Fact>
     Public Sub EnderecoDaPessoaAtualizadoPeloProspectComentaOAnterior()
