@@ -107,4 +107,23 @@ Public Class AbastecimentoTests
 
         Assert.Equal(1, CInt(api.Executar("SELECT COUNT(*) FROM RevisaoProgramada WHERE NumPat_RevProg = 66020")))
     End Sub
+
+    ''' <summary>A fill-up sent again under its sequence is changed in place: its quantity and editor change, its creator and the other fill-up are kept.</summary>
+    <Fact>
+    Public Sub AbastecimentoAlteradoPelaSequenciaMudaSoEle()
+        api.Executar("INSERT INTO Pessoas (Cod_pes, Nome_pes) VALUES (29550, 'Operador'), (29551, 'Posto')")
+        api.Executar("INSERT INTO TipoCombustivel (Codigo_TComb, Descricao_TComb) VALUES ('T2955', 'Diesel')")
+        api.Executar("INSERT INTO Equipamento (NumPat_Equ, TipoControle_Equ) VALUES (29550, 0)")
+        api.Executar("INSERT INTO Abastecimento (NumPatEqu_Abas, NumSeq_Abas, EmpObr_Abas, CodObr_Abas, HodometroInicial_Abas, HodometroFinal_Abas, Qtde_Abas, ValorUnt_Abas, " &
+            "CodOperador_Abas, CodForn_Abas, DataCad_Abas, UsrCad_Abas, CodTComb_Abas) VALUES (29550, 1, 29550, 'AB295', 0, 100, 10, 6, 29550, 29551, '2024-03-01', 'ROSA', 'T2955'), " &
+            "(29550, 2, 29550, 'AB295', 100, 200, 20, 6, 29550, 29551, '2024-03-02', 'ROSA', 'T2955')")
+
+        Assert.Equal("1", api.Postar("Abastecimento/GravarAbastecimento", "{""info_abastecimento"":{""NumPatEqu_Abas"":29550,""NumSeq_Abas"":1,""EmpObr_Abas"":29550,""CodObr_Abas"":""AB295""," &
+            """HodometroFinal_Abas"":100,""Qtde_Abas"":15,""ValorUnt_Abas"":6,""CodOperador_Abas"":29550,""CodForn_Abas"":29551," &
+            """DataCad_Abas"":""2024-03-01"",""UsrCad_Abas"":""ROSA"",""UsrAlt_Abas"":""ANA"",""CodTComb_Abas"":""T2955""}}"))
+
+        Assert.Equal("15 ANA ROSA 2024-03-01", api.Executar("SELECT CAST(CAST(Qtde_Abas AS INT) AS VARCHAR) + ' ' + UsrAlt_Abas + ' ' + UsrCad_Abas + ' ' + CONVERT(VARCHAR(10), DataCad_Abas, 120) FROM Abastecimento WHERE NumPatEqu_Abas = 29550 AND NumSeq_Abas = 1"))
+        Assert.Equal(20, CInt(api.Executar("SELECT Qtde_Abas FROM Abastecimento WHERE NumPatEqu_Abas = 29550 AND NumSeq_Abas = 2")))
+        Assert.Equal(2, CInt(api.Executar("SELECT COUNT(*) FROM Abastecimento WHERE NumPatEqu_Abas = 29550")))
+    End Sub
 End Class

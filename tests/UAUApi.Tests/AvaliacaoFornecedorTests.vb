@@ -114,4 +114,23 @@ Public Class AvaliacaoFornecedorTests
 
         Assert.Equal({"true", "false"}, {vinculado("AVALFOR 1-22520-22520"), vinculado("AVALFOR 2-22520-22520")})
     End Sub
+
+    ''' <summary>An evaluation sent again under its number is changed in place: its invoice changes, who made it and when, and the other evaluation are kept.</summary>
+    <Fact>
+    Public Sub AvaliacaoAlteradaGuardaQuemACadastrou()
+        api.Permitir("SQAVALIACFORNEC")
+        api.Executar("INSERT INTO AvalFornecedor (Num_AvalFor, CodPes_AvalFor, Emp_AvalFor, Doc_AvalFor, Parcela_AvalFor, UsrCad_AvalFor, DtCad_AvalFor) VALUES " &
+            "(1, 29560, 29560, 'NF 1', 0, 'ROSA', '2024-01-02'), (2, 29560, 29560, 'NF 9', 0, 'ROSA', '2024-01-02')")
+        Dim colunas = {"Num_AvalFor:System.Int32:1", "CodPes_AvalFor:System.Int32:29560", "Doc_AvalFor:System.String:""NF 2""", "Obs_AvalFor:System.String:""""",
+            "Resp_AvalFor:System.String:""ANA""", "CodResp_AvalFor:System.Int32:1", "Emp_AvalFor:System.Int32:29560", "CodObr_AvalFor:System.String:""""",
+            "Anexos_AvalFor:System.Int32:0", "Origem_AvalFor:System.String:""COTACAO 1""", "ProcCont_AvalFor:System.Int32:-1", "novoRegistro:System.Boolean:false"}.
+            Select(Function(c) c.Split(":"c))
+        Dim tabela = "[{" & String.Join(",", colunas.Select(Function(c) $"""{c(0)}"":""{c(1)}""")) & "},{" & String.Join(",", colunas.Select(Function(c) $"""{c(0)}"":{c(2)}")) & "}]"
+
+        Assert.Equal("true", api.Postar("AvaliacaoFornecedor/InserirAvaliacaoFornecedor", Newtonsoft.Json.JsonConvert.SerializeObject(New With {.dadosaval_forn_json = tabela})))
+
+        Assert.Equal("NF 2 ROSA 2024-01-02", api.Executar("SELECT Doc_AvalFor + ' ' + UsrCad_AvalFor + ' ' + CONVERT(VARCHAR(10), DtCad_AvalFor, 120) FROM AvalFornecedor WHERE Emp_AvalFor = 29560 AND CodPes_AvalFor = 29560 AND Num_AvalFor = 1"))
+        Assert.Equal("NF 9", api.Executar("SELECT Doc_AvalFor FROM AvalFornecedor WHERE Emp_AvalFor = 29560 AND CodPes_AvalFor = 29560 AND Num_AvalFor = 2"))
+        Assert.Equal(2, CInt(api.Executar("SELECT COUNT(*) FROM AvalFornecedor WHERE Emp_AvalFor = 29560")))
+    End Sub
 End Class

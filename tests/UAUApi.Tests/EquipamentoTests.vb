@@ -123,4 +123,21 @@ Public Class EquipamentoTests
         Assert.Equal({"T1P1", "T2P2", "X1P4"}, codigos("ConsultarPatrimonioEquipamentoPorEmpresaObraEDescricaoPatrimonio", """descricao"":""Trator %"""))
         Assert.Equal({"T1"}, codigos("ConsultarPatrimonioEquipamentoPorEmpresaObraCodigoEDescricaoPatrimonio", """codigo_patrimonio"":""T%"",""descricao_patrimonio"":""Trator"""))
     End Sub
+
+    ''' <summary>A stored equipment saved again is changed in place: its plate changes, and its fuel types and the other equipment are kept.</summary>
+    <Fact>
+    Public Sub EquipamentoExistenteGravadoMudaAPlacaEGuardaOsCombustiveis()
+        api.Permitir("PTCADVEICEQUI")
+        api.Executar("INSERT INTO Equipamento (NumPat_Equ, Placa_Equ, TipoControle_Equ) VALUES (29570, 'OLD2957', 1), (29571, 'OUT2957', 1)")
+        api.Executar("INSERT INTO CombEquipamento (NumPatEqu_Cequ, CodTComb_Cequ) VALUES (29570, 'D2957')")
+        Dim combustiveis = "[{\""CombEquipamento\"":[{\""Codigo_TComb\"":\""System.String\"",\""Descricao_TComb\"":\""System.String\""}]}]"
+
+        Dim texto = api.Postar("Equipamento/GravarDadosEquipamento", "{""info_equipamento"":{""numpat_equ"":29570,""tipocontrole_equ"":true," &
+            """usralt_equ"":"""",""placa_equ"":""NEW2957""},""datasettipo_combustivel_json"":""" & combustiveis & """}")
+
+        Assert.Equal("""""", texto)
+        Assert.Equal("NEW2957", api.Executar("SELECT Placa_Equ FROM Equipamento WHERE NumPat_Equ = 29570"))
+        Assert.Equal("OUT2957", api.Executar("SELECT Placa_Equ FROM Equipamento WHERE NumPat_Equ = 29571"))
+        Assert.Equal("D2957", api.Executar("SELECT CodTComb_Cequ FROM CombEquipamento WHERE NumPatEqu_Cequ = 29570"))
+    End Sub
 End Class
