@@ -117,4 +117,15 @@ Public Class ConfigGeraisTests
         Assert.Equal("bia n0v4", $"{acesso("username")} {acesso("password")}")
         Assert.Equal(1, CInt(api.Executar("SELECT COUNT(*) FROM ConfigUsuarios WHERE Usuario_cfg = 'U31950' AND Configuracao_cfg = 'BIUAU'")))
     End Sub
+
+    ''' <summary>A user's failed sign-in count saved again replaces the stored one in the same row; another user's count is kept.</summary>
+    <Fact>
+    Public Sub TentativasDeLogonGravadasDeNovoTrocamOValor()
+        api.Executar("INSERT INTO ConfigUsuarios (Usuario_cfg, Configuracao_cfg, Valor_cfg) VALUES ('U29590', 'WTentativasLogon', '2'), ('U29591', 'WTentativasLogon', '4')")
+
+        api.Postar("ConfigGerais/GravarTentativasLogon", "{""usuario"":""U29590"",""num_tentativas"":0}")
+
+        Assert.Equal("0 1", api.Executar("SELECT MAX(Valor_cfg) + ' ' + CAST(COUNT(*) AS VARCHAR) FROM ConfigUsuarios WHERE Usuario_cfg = 'U29590' AND Configuracao_cfg = 'WTentativasLogon'"))
+        Assert.Equal("4", api.Executar("SELECT Valor_cfg FROM ConfigUsuarios WHERE Usuario_cfg = 'U29591' AND Configuracao_cfg = 'WTentativasLogon'"))
+    End Sub
 End Class

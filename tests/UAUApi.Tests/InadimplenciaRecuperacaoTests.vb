@@ -244,4 +244,29 @@ Public Class InadimplenciaRecuperacaoTests
                                      "FROM InadimpEtapa WHERE NumIep_ine = 31920 AND Num_ine = 1")))
         Assert.Equal(1, CInt(api.Executar("SELECT COUNT(*) FROM InadimpEtapa WHERE NumIep_ine = 31920")))
     End Sub
+
+    ''' <summary>A general stage's observation sent again under its number is changed in place; the stage's other observation is kept.</summary>
+    <Fact>
+    Public Sub ObservacaoDaEtapaGeralAlteradaPeloNumero()
+        api.Executar("INSERT INTO InadimpEtapaGeralObs (NumIeg_igo, Num_igo, Obs_igo, DataCad_igo, UsrCad_igo) VALUES (29580, 1, 'Primeira', '2024-01-01', ''), (29580, 2, 'Segunda', '2024-01-01', '')")
+
+        api.Postar("InadimplenciaRecuperacao/GravarObservacaoEtapa", "{""numero_obs"":1,""numero_etapa"":29580,""obs_etapa"":""Primeira revista"",""data_cadastro"":""2024-01-01""}")
+
+        Assert.Equal("Primeira revista", api.Executar("SELECT Obs_igo FROM InadimpEtapaGeralObs WHERE NumIeg_igo = 29580 AND Num_igo = 1"))
+        Assert.Equal("Segunda", api.Executar("SELECT Obs_igo FROM InadimpEtapaGeralObs WHERE NumIeg_igo = 29580 AND Num_igo = 2"))
+        Assert.Equal(2, CInt(api.Executar("SELECT COUNT(*) FROM InadimpEtapaGeralObs WHERE NumIeg_igo = 29580")))
+    End Sub
+
+    ''' <summary>A recovery stage's observation sent again under its number is changed in place; the stage's other observation and the other stage's are kept.</summary>
+    <Fact>
+    Public Sub ObservacaoDaEtapaDaRecuperacaoAlteradaPeloNumero()
+        api.Executar("INSERT INTO InadimpEtapaObs (NumIep_ino, NumIne_ino, Num_ino, Obs_ino, DataCad_ino, UsrCad_ino) VALUES " &
+                     "(29581, 1, 1, 'Primeira', '2024-01-01', ''), (29581, 1, 2, 'Segunda', '2024-01-01', ''), (29581, 2, 1, 'Outra etapa', '2024-01-01', '')")
+
+        api.Postar("InadimplenciaRecuperacao/GravarObservacaoEtapaRecup", "{""codigo_recup"":29581,""codigoetapa_recup"":1,""codigoobsetapa_recup"":1,""observacao"":""Cliente avisado"",""data_cadastro"":""2024-01-01""}")
+
+        Assert.Equal("Cliente avisado|Segunda|Outra etapa", String.Join("|", {"1 AND Num_ino = 1", "1 AND Num_ino = 2", "2 AND Num_ino = 1"}.
+            Select(Function(w) CStr(api.Executar("SELECT Obs_ino FROM InadimpEtapaObs WHERE NumIep_ino = 29581 AND NumIne_ino = " & w)))))
+        Assert.Equal(3, CInt(api.Executar("SELECT COUNT(*) FROM InadimpEtapaObs WHERE NumIep_ino = 29581")))
+    End Sub
 End Class
