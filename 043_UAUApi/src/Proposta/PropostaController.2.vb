@@ -88,6 +88,7 @@ Namespace Proposta
 
             Try
 
+                proposta.InicializaDicionario()
                 ' The change time comes from the server clock, not from the request, and the flag
                 ' arguments are the same on every call.
                 proposta.AlterarDatasProposta(request.numero_proposta, request.data_cadastro, Now, True, False, False, False, False, False)
