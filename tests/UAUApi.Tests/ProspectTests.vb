@@ -44,33 +44,24 @@ Public Class ProspectTests
         Assert.Equal("Rua das Flores 1", $"{endereco("logradouro")} {endereco("enderecoProprio")}")
     End Sub
 
-    ''' <summary>A prospect's document is changed under its prospect and type (and read back), then deleted by them.</summary>
+    ''' <summary>
+    ''' A prospect's document is changed under its prospect and type (and read back), then deleted by them; the prospect's
+    ''' document of another type and another prospect's of the same type stay.
+    ''' </summary>
     <Fact>
     Public Sub DocumentoDoProspectEAlteradoEExcluido()
-        api.Executar("INSERT INTO ProspectDoc (NumPpt_ppd, Tipo_ppd, Registro_ppd) VALUES (10060, 1, 'GO-1')")
+        api.Executar("INSERT INTO ProspectDoc (NumPpt_ppd, Tipo_ppd, Registro_ppd) VALUES (10060, 1, 'GO-1'), (10060, 2, 'CNH-1'), (25681, 1, 'SP-1')")
 
         api.Postar("Prospect/AlterarDocumentoProspect", "{""prospectdoc_info"": {""numProspect"": 10060, ""tipoProspect"": 1, ""registro"": ""GO-2"", " &
                    """orgaoEmissor"": ""SSP"", ""usuarioAlterou"": ""ana""}, ""atualizadocumento_pessoas"": false, ""usuario_logado"": ""ana""}")
         Assert.Equal("GO-2 SSP", api.Executar("SELECT Registro_ppd + ' ' + OrgaoEmissor_ppd FROM ProspectDoc WHERE NumPpt_ppd = 10060 AND Tipo_ppd = 1"))
+        Assert.Equal("CNH-1 SP-1", api.Executar("SELECT MIN(Registro_ppd) + ' ' + MAX(Registro_ppd) FROM ProspectDoc WHERE (NumPpt_ppd = 10060 AND Tipo_ppd = 2) OR (NumPpt_ppd = 25681 AND Tipo_ppd = 1)"))
         Assert.Equal("true", api.Postar("Prospect/ExisteDocumentoCadastrado", "{""cod_prospect"": 10060, ""tipo_doc"": 1}"))
-        Assert.Equal({"GO-2"}, CType(JArray.Parse(api.Postar("Prospect/ConsultarDocumentosProspect", "{""cod_prospect"": 10060}"))(0), JObject)("Documentos").Skip(1).Select(Function(d) CStr(d("Registro_ppd"))))
+        Assert.Equal({"CNH-1", "GO-2"}, CType(JArray.Parse(api.Postar("Prospect/ConsultarDocumentosProspect", "{""cod_prospect"": 10060}"))(0), JObject)("Documentos").Skip(1).Select(Function(d) CStr(d("Registro_ppd"))).OrderBy(Function(r) r))
 
         api.Postar("Prospect/ExcluirDocumentoProspectPorChave", "{""cod_prospect"": 10060, ""tipo_doc"": 1, ""atualizar_pessoas"": false, ""usuario_logado"": ""ana""}")
-        Assert.Equal(0, CInt(api.Executar("SELECT COUNT(*) FROM ProspectDoc WHERE NumPpt_ppd = 10060")))
+        Assert.Equal("CNH-1", api.Executar("SELECT Registro_ppd FROM ProspectDoc WHERE NumPpt_ppd = 10060"))
         Assert.Equal("false", api.Postar("Prospect/ExisteDocumentoCadastrado", "{""cod_prospect"": 10060, ""tipo_doc"": 1}"))
-    End Sub
-
-    ''' <summary>A prospect's document altered changes only the one of its type: the prospect's other document and another prospect's of the same type stay.</summary>
-    <Fact>
-    Public Sub DocumentoAlteradoSoNoSeuTipo()
-        api.Executar("INSERT INTO ProspectDoc (NumPpt_ppd, Tipo_ppd, Registro_ppd) VALUES (25680, 1, 'GO-1'), (25680, 2, 'CNH-1'), (25681, 1, 'SP-1')")
-
-        api.Postar("Prospect/AlterarDocumentoProspect", "{""prospectdoc_info"": {""numProspect"": 25680, ""tipoProspect"": 1, ""registro"": ""GO-2"", " &
-                   """orgaoEmissor"": ""SSP"", ""usuarioAlterou"": ""ana""}, ""atualizadocumento_pessoas"": false, ""usuario_logado"": ""ana""}")
-
-        Assert.Equal("GO-2", api.Executar("SELECT Registro_ppd FROM ProspectDoc WHERE NumPpt_ppd = 25680 AND Tipo_ppd = 1"))
-        Assert.Equal("CNH-1", api.Executar("SELECT Registro_ppd FROM ProspectDoc WHERE NumPpt_ppd = 25680 AND Tipo_ppd = 2"))
-        Assert.Equal("SP-1", api.Executar("SELECT Registro_ppd FROM ProspectDoc WHERE NumPpt_ppd = 25681 AND Tipo_ppd = 1"))
     End Sub
 
     ''' <summary>
@@ -460,22 +451,12 @@ Public Class ProspectTests
         Assert.Equal("Av Trabalho Loja Sul", $"{linha("Endereco_pend")} {linha("NomeEmp_pend")}")
     End Sub
 
-    ''' <summary>The additional data sent are saved under the prospect they name.</summary>
+    ''' <summary>The additional data sent are saved under the prospect they name, in place of its stored ones, in one row; another prospect's stay.</summary>
     <Fact>
     Public Sub DadosAdicionaisSaoGravadosNoProspect()
+        api.Executar("INSERT INTO ProspectFis (NumPpt_ppf, Sexo_ppf) VALUES (65200, 1), (25671, 1)")
         api.Postar("Prospect/GravarDadosAdicionais", "{""prospectfis_info"": {""numeroProspect"": 65200, ""sexo"": 2}, ""atualizar_pessoas"": false, ""usuario_logado"": ""ana""}")
-        Assert.Equal(2, CInt(api.Executar("SELECT Sexo_ppf FROM ProspectFis WHERE NumPpt_ppf = 65200")))
-    End Sub
-
-    ''' <summary>The additional data saved again for a prospect take the place of its stored ones, in one row; another prospect's stay.</summary>
-    <Fact>
-    Public Sub DadosAdicionaisGravadosDeNovoSubstituemOsDoProspect()
-        api.Executar("INSERT INTO ProspectFis (NumPpt_ppf, Sexo_ppf) VALUES (25670, 1), (25671, 1)")
-
-        api.Postar("Prospect/GravarDadosAdicionais", "{""prospectfis_info"": {""numeroProspect"": 25670, ""sexo"": 2}, ""atualizar_pessoas"": false, ""usuario_logado"": ""ana""}")
-
-        Assert.Equal("2 1", CStr(api.Executar("SELECT CAST(Sexo_ppf AS VARCHAR) + ' ' + CAST((SELECT COUNT(*) FROM ProspectFis WHERE NumPpt_ppf = 25670) AS VARCHAR) FROM ProspectFis WHERE NumPpt_ppf = 25670")))
-        Assert.Equal(1, CInt(api.Executar("SELECT Sexo_ppf FROM ProspectFis WHERE NumPpt_ppf = 25671")))
+        Assert.Equal("2 1 1", CStr(api.Executar("SELECT CAST(MAX(Sexo_ppf) AS VARCHAR) + ' ' + CAST(COUNT(*) AS VARCHAR) + ' ' + (SELECT CAST(Sexo_ppf AS VARCHAR) FROM ProspectFis WHERE NumPpt_ppf = 25671) FROM ProspectFis WHERE NumPpt_ppf = 65200")))
     End Sub
 
     ''' <summary>A phone held by another person is told apart (OutraPessoa, 3) when the request names the prospect's own person.</summary>
