@@ -246,6 +246,25 @@ Public Class QuestionarioTests
             CStr(dados("Empresa")("Desc_emp")), CStr(dados("Obras")("Descr_obr")), CStr(dados("Composicoes")("Descr_comp"))}))
     End Sub
 
+    ''' <summary>ImportarDadosFVSQuestionario for a FVSUNIDADE identifier adds the unit of the check and the block or stage the unit stands in.</summary>
+    <Fact>
+    Public Sub DadosDaFvsDaUnidadeComSeuBloco()
+        api.Executar("INSERT INTO AnexoChaveVinculo (Constante_acv, Tabela_acv, CampoAnexo_acv, CampoEmpresa_acv, Chave_acv) SELECT 'FVSUNIDADE', 'FVSUnidade', 'Anexos_FvsUn', 'Empresa_FvsUn', " &
+            "'NumContServ_FvsUn-CodServico_FvsUn-Obra_FvsUn-Prod_FvsUn-NumPer_FvsUn' WHERE NOT EXISTS (SELECT 1 FROM AnexoChaveVinculo WHERE Constante_acv = 'FVSUNIDADE')")
+        api.Executar("INSERT INTO Empresas (Codigo_emp, Desc_emp) VALUES (29450, 'Construtora 29450')")
+        api.Executar("INSERT INTO Obras (Empresa_obr, Cod_obr, Descr_obr) VALUES (29450, 'Q2945', 'Torre 29450')")
+        api.Executar("INSERT INTO Composicoes (Cod_comp, Descr_comp, Unid_comp) VALUES ('S29450', 'Reboco 29450', 'M2')")
+        api.Executar("INSERT INTO RegistroControleServico (Num_ContServ, CodServico_ContServ, Emp_ContServ, Obra_ContServ, Aprovado_ContServ, Anotacao_ContServ) VALUES (29450, 'S29450', 29450, 'Q2945', 0, 'Conferir reboco')")
+        api.Executar("INSERT INTO FVSUnidade (Empresa_FvsUn, Obra_FvsUn, CodServico_FvsUn, NumContServ_FvsUn, Prod_FvsUn, NumPer_FvsUn, Aprovada_FvsUn) VALUES (29450, 'Q2945', 'S29450', 29450, 29450, 1, 0)")
+        api.Executar("INSERT INTO PrdSrv (NumProd_psc, Descricao_psc) VALUES (29450, 'Apartamentos 29450')")
+        api.Executar("INSERT INTO UnidadePer (Empresa_unid, Prod_unid, NumPer_unid, Obra_unid, Identificador_unid, NumObe_unid) VALUES (29450, 29450, 1, 'Q2945', 'AP 101', 2)")
+        api.Executar("INSERT INTO ObraBlocoEtapa (Empresa_obe, Obra_obe, Num_obe, Cod_obe, Descr_obe) VALUES (29450, 'Q2945', 2, 'B2', 'Bloco 2')")
+
+        Dim dados = JArray.Parse(api.Postar("Questionario/ImportarDadosFVSQuestionario", JsonConvert.SerializeObject(New With {.identificador = "FVSUNIDADE 29450-S29450-Q2945-29450-1-29450",
+            .ds_questionario_json = "[{""Questionario"":[{""NumForm_qtp"":""System.Int16""}]}]"}))).SelectMany(Function(t) CType(t, JObject).Properties()).ToDictionary(Function(p) p.Name, Function(p) p.Value.Skip(1).FirstOrDefault())
+        Assert.Equal("AP 101 Bloco 2", $"{dados("UnidadePer")("Identificador_unid")} {dados("ObraBlocoEtapa")("Descr_obe")}")
+    End Sub
+
     ''' <summary>RetornarDataWebService answers the server's date and time.</summary>
     <Fact>
     Public Sub DataDoServidor()

@@ -797,7 +797,7 @@ Namespace Questionario
                                         repUni = gPer.ConsultarUnidadePerPorChave(Short.Parse(drReg("Empresa_FvsUn").ToString), Integer.Parse(drReg("Prod_FvsUn").ToString), Integer.Parse(drReg("NumPer_FvsUn").ToString))
 
                                         Dim dtUncPer As New DataTable("UnidadePer")
-                                        dtUncPer = MetodosGerais.RetornaDataTable(repUni.DefaultView, "UnidadePer")
+                                        dtUncPer = MetodosGerais.RetornaDataTable(repUni.DefaultView.Clone(), "UnidadePer")
 
                                         If Not dsQuestionarioFvs.Tables.Contains("UnidadePer") Then
                                             dsQuestionarioFvs.Tables.Add(dtUncPer)
