@@ -112,7 +112,7 @@ Namespace Gerenciadores
         Private Sub PreencherValoresReajustados(tabela As DataTable, ambiente As Global.UAU.VendasProxy.CalculoParcela.AmbienteCalculoParcelas,
                                                 dataCalculo As Date, dataCorrecao As Date, valorPresente As Boolean)
             For Each linha As DataRow In tabela.Rows
-                Dim calculo As Global.UAU.CalculoParcelas.Services.Interfaces.clsParcelaCalculada = ambiente.RetornaCalculoDaParcela(linha, dataCalculo, dataCorrecao, valorPresente, False, False)
+                Dim calculo As Global.UAU.CalculoParcelas.Services.Interfaces.clsParcelaCalculada = ambiente.RetornaCalculoDaParcela(linha, dataCalculo.Date, dataCorrecao.Date, valorPresente, False, False)
                 Dim valores As New Dictionary(Of String, Object) From {
                     {"ValorReaj", calculo.dblValorParcela}, {"vlrJurosParcela", calculo.dblValJurosParcela}, {"vlrCorrecao", calculo.dblValCorrecao},
                     {"vlrJurosAtraso", calculo.dblValJuroAtraso}, {"ValorMulta", calculo.dblValMulta}, {"txJuros", calculo.dblValTxJuros},
