@@ -155,7 +155,7 @@ Public Class FormasPagamento
                 listaFormasPagamento.Add(formaPagamento)
             Next
 
-            For x = 1 To 4
+            For x = 1 To 5
                 formaPagamento = New FormasPagamento
                 formaPagamento.Banco = "453"
                 ' This bank's codes carry no leading zero. The numeric comparison in

@@ -83,6 +83,15 @@ Public Class FinanceiroTests
         Assert.Equal({"05 Remessa 3", "30 Remessa 1"}, config.Select(Function(c) $"{c("FormaPagamento")} {c("TipoEmissaoPadrao")} {c("TipoPagamento")}"))
     End Sub
 
+    ''' <summary>The catalogue's payment forms of bank 453 are all five it lists, its administrative cheque (92) the last.</summary>
+    <Fact>
+    Public Sub FormasDePagamentoDoBanco453ComChequeAdministrativo()
+        Dim formas = JArray.Parse(api.Postar("Financeiro/ConsultarFormasPagamento", "{""Banco"":""453""}"))
+
+        Assert.Equal({"1", "2", "4", "8", "92 CHEQUE ADM/DTVM"},
+                     formas.Select(Function(f) If(CStr(f("FormaPgtoEletronico")) = "92", $"92 {f("Descricao")}", CStr(f("FormaPgtoEletronico")))))
+    End Sub
+
     ''' <summary>The catalogue's payment forms of a group with no bank asked come from every bank that has forms of that group.</summary>
     <Fact>
     Public Sub FormasDePagamentoDoGrupoSemBanco()
