@@ -800,7 +800,7 @@ Public Class GerPendencia
                     ' Also, the date filter and the representative conditions below never apply
                     ' together.
                     If dtIni <> Nothing Then
-                        sql.Append("AND DtPrev_pen BETWEEN '" + Format(dtIni, "MM/dd/yyyy") + "' AND '" + Format(dtFim, "MM/dd/yyyy") + "' ")
+                        sql.Append("AND DtPrev_pen BETWEEN '" + Format(dtIni, "MM/dd/yyyy") + "' AND '" + Format(dtFim, "MM/dd/yyyy 23:59:59") + "' ")
                     Else
                         ' AQUI SE ATENTAR QUANDO A PEND É DE OUTRA PESSOA REPRESENTANTE
                         sql.Append(" OR Pendencia.QuemR_Pen = (")
