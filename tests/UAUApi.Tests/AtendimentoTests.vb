@@ -207,6 +207,28 @@ Public Class AtendimentoTests
         Assert.Equal(1L, CLng(api.Executar("SELECT COUNT(*) FROM Atendimento WHERE CodPes_atd = 14002")))
     End Sub
 
+    ''' <summary>GerarAtendimentoPorChatOnlineCliente sends the evaluation mail of the ticket it has just closed, from the attendant's mail account: with no account set up for the attendant, the answer tells of it.</summary>
+    <Fact>
+    Public Sub AtendimentoPorChatEnviaAvaliacao()
+        api.Executar("INSERT INTO Pessoas (Cod_pes, Nome_pes, Cpf_pes, Status_pes, Email_pes) VALUES (20260, 'Cliente Chat 20260', '20260202649', 0, 'cliente20260@example.com')")
+        api.Executar("INSERT INTO Usuarios (Login_usr, Nome_usr, RepresentaGrupo_usr, RepresentaDepartamento_usr) VALUES ('cht20260', 'Atendente 20260', 0, 0)")
+        api.Executar("INSERT INTO CategoriasDeComentario (Codigo_cger, Desc_cger, NumVcwf_CGer, GerarAvaliacao_cger) VALUES ('AT20260', 'Chat 20260', 20260, 1)")
+        api.Executar("INSERT INTO VinculoCategoriaWorkFlow (Num_vcwf, Tipo_vcwf) VALUES (20260, 0)")
+        api.Executar("INSERT INTO CanalComunicacao (Num_Ccm, Descr_Ccm, UsrCad_Ccm, DataCad_Ccm, AtInat_Ccm) VALUES (20260, 'Chat 20260', 'cht20260', '2026-01-01', 0)")
+        api.Executar("INSERT INTO WorkFlow (NumVcwf_Wkf, NumWorkflow_wkf, DataCad_wkf, UsrCad_wkf, Prazo_wkf) VALUES (20260, 1, '2026-01-01', 'cht20260', 1)")
+        api.Executar("INSERT INTO PassoWorkflow (NumVcwf_pwf, NumWorkflow_pwf, NumPasso_pwf, UsrResp_pwf, Obs_pwf, ComEmail_pwf, TempoTermino_pwf, UsrCad_pwf, DataCad_pwf, Decisao_pwf, VisivelUAUweb_pwf, MultiplaResposta_pwf) " &
+            "VALUES (20260, 1, 1, 'cht20260', 'Responder', 0, 1, 'cht20260', '2026-01-01', 0, 0, 0)")
+        api.Executar("INSERT INTO PassoWorkFlowSeq (NumPasso_pwfs, NumWorkflow_pwfs, NumVcwf_pwfs, Num_pwfs, NumSeq_pwfs, Caminho_pwfs) VALUES (1, 1, 20260, 1, NULL, 0)")
+        api.Executar("INSERT INTO ConfigAvaliacaoAtendimento (Num_caa, UsrAlt_caa, Mensagem_caa, AtInat_caa, DataAlt_caa) SELECT 1, 'cht20260', '{\rtf1\ansi Atendimento $#Atendimento#$ encerrado.\par}', 0, '2026-01-01' " &
+            "WHERE NOT EXISTS (SELECT 1 FROM ConfigAvaliacaoAtendimento)")
+        Dim pedido = "{""dados_atendimento"":{""CPF"":""202.602.026-49"",""NomeCliente"":""Cliente Chat 20260"",""CodCategoria"":""AT20260"",""DescAtendimento"":""Duvida 20260"",""DescChat"":""Respondida""," &
+            """UsrAtendente"":""cht20260"",""CanalComunicacao"":""20260"",""Email"":"""",""CodAtd"":""0""}}"
+
+        Dim resposta = api.Cliente.PostAsync("api/v1/Atendimento/GerarAtendimentoPorChatOnlineCliente", New StringContent(pedido, Text.Encoding.UTF8, "application/json")).Result
+        Assert.Contains("conta usuario/email  cht20260", resposta.Content.ReadAsStringAsync().Result)
+        Assert.Equal(1L, CLng(api.Executar("SELECT COUNT(*) FROM Atendimento WHERE CodPes_atd = 20260 AND Status_atd = 1")))
+    End Sub
+
     ''' <summary>EnviarEmailInternoAlteracaoObsPendencia leaves an internal mail telling of a note's change, with the ticket, the old and the new text.</summary>
     <Fact>
     Public Sub AvisaAlteracaoDaObservacao()

@@ -704,13 +704,13 @@ Namespace Atendimento
                 chatAtendimento.UsrAtendente = request.dados_atendimento.UsrAtendente
 
                 retornoGravacao = oGerAtendimentoAuto.GerarAtendimentoChat(chatAtendimento)
-                If retornoGravacao.Sucesso And request.dados_atendimento.CodAtd > 0 Then
-                    oAtendimento = oGerAtendimento.ConsultarAtendimentoPorChave(request.dados_atendimento.CodAtd)
+                If retornoGravacao.Sucesso And chatAtendimento.CodAtd > 0 Then
+                    oAtendimento = oGerAtendimento.ConsultarAtendimentoPorChave(chatAtendimento.CodAtd)
                     If oAtendimento.RowCount > 0 Then
                         If oAtendimento.Status_atd = 1 Then
-                            Dim msgHTML As String = oAvaliacaoAtendimento.PreencherAvaliacaoAtendimento(request.dados_atendimento.CodAtd, 0)
+                            Dim msgHTML As String = oAvaliacaoAtendimento.PreencherAvaliacaoAtendimento(chatAtendimento.CodAtd, 0)
                             If Len(msgHTML) > 0 Then
-                                oGerAtendimento.GerarEmailAvaliacaoAtendimento(request.dados_atendimento.CodAtd, request.dados_atendimento.UsrAtendente, msgHTML)
+                                oGerAtendimento.GerarEmailAvaliacaoAtendimento(chatAtendimento.CodAtd, request.dados_atendimento.UsrAtendente, msgHTML)
                             End If
                         End If
                     End If
