@@ -85,6 +85,18 @@ Public Class AnexoTests
         Assert.Equal(1, CInt(api.Executar("SELECT COUNT(*) FROM Comentario WHERE NumDoc_Com = 'PESSOAS 16001'")))
     End Sub
 
+    ''' <summary>A private comment for a user, sent with an empty list of groups beside it, is stored for that user.</summary>
+    <Fact>
+    Public Sub ComentarioPrivadoDeUsuarioComListaDeGruposVaziaGuardaOUsuario()
+        api.Executar("INSERT INTO Usuarios (Login_usr, Nome_usr) VALUES ('U25810', 'Dora')")
+        api.Executar("INSERT INTO Pessoas (Cod_pes, Nome_pes) VALUES (25810, 'Elisa')")
+
+        api.Postar("Anexo/GravarComentarioAnexo", "{""Chave"":""pessoa"",""Campos"":""25810"",""Usuario"":""U25810"",""Comentario"":""Visita"",""TipoComentario"":""1""," &
+            """UsuarioPrivado"":[{""Login_usr"":""U25810""}],""GrupoPrivado"":[]}")
+
+        Assert.Equal("U25810", api.Executar("SELECT UsrLogin_Com FROM Comentario WHERE NumDoc_Com = 'PESSOAS 25810'"))
+    End Sub
+
     ''' <summary>The attachment links of compositions and of people that the tests below use, put in by whichever runs first.</summary>
     Private Const VinculoComposicoes = "INSERT INTO AnexoChaveVinculo (Constante_acv, Tabela_acv, CampoAnexo_acv, CampoEmpresa_acv, Chave_acv) " &
         "SELECT 'COMPOSICOES', 'Composicoes', 'Anexos_comp', '', 'Cod_comp' WHERE NOT EXISTS (SELECT 1 FROM AnexoChaveVinculo WHERE Constante_acv = 'COMPOSICOES')"

@@ -456,7 +456,7 @@ Namespace Anexo
                 End If
 
                 If Not IsNothing(request.GrupoPrivado) Then
-                    itensUsrGrupoUsr = request.GrupoPrivado.Select(Function(x) x.Cod_cad).ToList.ToArray
+                    If qntdUsuarios = 0 Then itensUsrGrupoUsr = request.GrupoPrivado.Select(Function(x) x.Cod_cad).ToList.ToArray
                     qntdGruposUsuarios = request.GrupoPrivado.Count()
                 End If
 
