@@ -219,6 +219,33 @@ Public Class AcompContratosTests
     End Sub
 
     ''' <summary>
+    ''' A follow-up with an inspection (FVS) of its own, listed after one whose FVS is kept by unit and structure, is exported
+    ''' with its own FVS.
+    ''' </summary>
+    <Fact>
+    Public Sub FvsPropriaDepoisDeFvsPorUnidadeEstrutura()
+        api.Executar("INSERT INTO Empresas (Codigo_emp, Desc_emp) VALUES (25810, 'Empresa 25810')")
+        api.Executar("INSERT INTO Obras (Empresa_obr, Cod_obr, Descr_obr, Status_obr) VALUES (25810, 'W2581', 'Obra 2581', 0)")
+        api.Executar("INSERT INTO ObrUsr (Usr_uo, Emp_uo, Obr_uo) VALUES ('u25810', 25810, 'W2581')")
+        api.Executar("INSERT INTO Contratos (Empresa_cont, Cod_cont, Obra_cont, Situacao_cont, Status_cont, Objeto_cont) VALUES (25810, 25810, 'W2581', 0, 1, 'Reboco')")
+        api.Executar("INSERT INTO ItensContrato (Empresa_itens, Contrato_itens, Item_itens, Serv_itens, Qtde_itens, Preco_itens, TipoServMat_Itens) VALUES (25810, 25810, 1, 'S2581', 10, 20, 0), (25810, 25810, 2, 'S2582', 10, 20, 0)")
+        api.Executar("INSERT INTO ItensDeEstrutura (Codigo_cger, Desc_cger) VALUES ('E2581', 'Parede 2581')")
+        api.Executar("INSERT INTO AcompExecContrato (Empresa_aec, Contrato_aec, Cod_aec, Item_aec, Serv_aec, CodItem_aec, Sequencia_aec, Qtde_aec, Porc_aec, Status_aec) VALUES " &
+            "(25810, 25810, 1, 1, 'S2581', 'E2581', '1', 5, 5, 0), (25810, 25810, 2, 2, 'S2582', '', '0', 5, 5, 0)")
+        api.Executar("INSERT INTO Composicoes (Cod_comp, Descr_comp) VALUES ('S2581', 'Reboco 2581'), ('S2582', 'Pintura 2582')")
+        api.Executar("INSERT INTO PrdSrv (NumProd_psc, Descricao_psc) VALUES (25810, 'Apto 2581')")
+        api.Executar("INSERT INTO UnidadePer (Empresa_unid, Obra_unid, Prod_unid, NumPer_unid, Identificador_unid) VALUES (25810, 'W2581', 25810, 1, 'A-2581')")
+        api.Executar("INSERT INTO RegistroControleServico (Emp_ContServ, Obra_ContServ, Num_ContServ, CodServico_ContServ, LocalRegistro_ContServ, Responsavel_ContServ, Origem_ContServ) VALUES " &
+            "(25810, 'W2581', 25810, 'S2581', 'Bloco', 'Resp', NULL), (25810, 'W2581', 25811, 'S2582', 'Sala', 'Resp', 'ACOMPEXECCONTRATO 2-25810-S2582-W2581-25810')")
+        api.Executar("INSERT INTO FVSUnidade (Empresa_FvsUn, Obra_FvsUn, CodServico_FvsUn, NumContServ_FvsUn, Prod_FvsUn, NumPer_FvsUn, Aprovada_FvsUn) VALUES (25810, 'W2581', 'S2581', 25810, 25810, 1, 0)")
+        api.Executar("INSERT INTO FVSUnidadeEstrutura (Empresa_FvsUnEst, Obra_FvsUnEst, CodServico_FvsUnEst, NumContServ_FvsUnEst, Prod_FvsUnEst, NumPer_FvsUnEst, Sequencia_FvsUnEst, Tipo_FvsUnEst, CodItem_FvsUnEst, Aprovada_FvsUnEst) " &
+                     "VALUES (25810, 'W2581', 'S2581', 25810, 25810, 1, '1', 1, 'E2581', 0)")
+
+        Dim servicos = JArray.Parse(api.Postar("AcompContratos/ExportarServicosPorEmpresaObraUsuario", "{""codigo_empresa"":25810,""codigo_obra"":""W2581"",""usuario"":""u25810""}"))
+        Assert.Equal("S2581 25810|S2582 25811", String.Join("|", servicos.Select(Function(l) $"{l("Serv_aec")} {String.Join(",", l("fvs").Select(Function(f) CStr(f("Num_ContServ"))))}")))
+    End Sub
+
+    ''' <summary>
     ''' A contract's follow-up is refused, and not saved, once the contract's end plus its grace days has passed; a contract
     ''' ended as long ago with no grace set is not blocked.
     ''' </summary>

@@ -59,6 +59,7 @@ Public Class AcompContratosController
             dt = objAcompExecContrato.ConsultarCompactoServicosAbertosPorEmpresaObraUsuario(request.codigo_empresa, request.codigo_obra, request.usuario)
             For Each row As DataRow In dt.Rows
                 dtFvs = New DataTable
+                boolPegouFVSPorUnidadesEstruturas = False
                 servico = New Models.AcompanhamentosServicos.APP.Servicos
                 servico.Anexos_aec = InteiroNull(row("Anexos_aec"))
                 servico.CodGeral_aec = InteiroNull(row("CodGeral_aec"))
