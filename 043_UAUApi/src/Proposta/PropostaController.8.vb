@@ -57,21 +57,19 @@ Namespace Proposta
                     If Not IsDBNull(row.Item("GrupoParc_Prc")) Then .grupoParcela = row.Item("GrupoParc_Prc")
                     If Not IsDBNull(row.Item("TotParcGrupo_prc")) Then .qtdTotalGrupo = row.Item("TotParcGrupo_prc")
                     If Not IsDBNull(row.Item("DtJurosComJuros_Prc")) Then .jurosComJuros = row.Item("DtJurosComJuros_Prc")
-                    ' The If operator takes its type from the Date branch, so Nothing becomes the
-                    ' Date default (DateTime.MinValue) here rather than an empty value, whatever
-                    ' the property's type. .Date drops the time of day, so a value at 14:30
-                    ' becomes midnight of the same day.
-                    .dataSegundoJuros = If(Not IsDBNull(row.Item("DataSegJuros_prc")), Convert.ToDateTime(row.Item("DataSegJuros_prc")).Date, Nothing)
-                    ' The same typing rule applies here: a null percentage becomes 0.0, which
-                    ' cannot be told apart from a stored zero.
-                    .percentualSegundoJuros = If(Not IsDBNull(row.Item("PorcSegJuros_prc")), Convert.ToDouble(row.Item("PorcSegJuros_prc")), Nothing)
+                    ' A null column gives Nothing (the If takes its type from the Date? branch).
+                    ' .Date drops the time of day, so a value at 14:30 becomes midnight of the same
+                    ' day.
+                    .dataSegundoJuros = If(Not IsDBNull(row.Item("DataSegJuros_prc")), Convert.ToDateTime(row.Item("DataSegJuros_prc")).Date, CType(Nothing, Date?))
+                    ' The same typing rule applies here: a null percentage gives Nothing.
+                    .percentualSegundoJuros = If(Not IsDBNull(row.Item("PorcSegJuros_prc")), Convert.ToDouble(row.Item("PorcSegJuros_prc")), CType(Nothing, Double?))
                     If Not IsDBNull(row.Item("CarenciaAtraso_prc")) Then .carenciaAtraso = row.Item("CarenciaAtraso_prc")
                     If Not IsDBNull(row.Item("CarenciaAtrasoCorrecao_prc")) Then .carenciaAtrasoCorrecao = row.Item("CarenciaAtrasoCorrecao_prc")
                     If Not IsDBNull(row.Item("CobrarJurosProRata_prc")) Then .cobrarJurosProRata = row.Item("CobrarJurosProRata_prc")
                     If Not IsDBNull(row.Item("CobrarJurosProRataPrimeiroMes_prc")) Then .cobrarJurosProRataPrimeiroMes = row.Item("CobrarJurosProRataPrimeiroMes_prc")
-                    ' As with the second-interest date, a null start date becomes
-                    ' DateTime.MinValue and any time of day is dropped.
-                    .dataInicioAluguel = If(Not IsDBNull(row.Item("DataIniPeriodoAluguel_prc")), Convert.ToDateTime(row.Item("DataIniPeriodoAluguel_prc")).Date, Nothing)
+                    ' As with the second-interest date, a null start date gives Nothing and any
+                    ' time of day is dropped.
+                    .dataInicioAluguel = If(Not IsDBNull(row.Item("DataIniPeriodoAluguel_prc")), Convert.ToDateTime(row.Item("DataIniPeriodoAluguel_prc")).Date, CType(Nothing, Date?))
                     If Not IsDBNull(row.Item("CobrarTxAdm_prc")) Then .cobrarTaxaAdministrativa = row.Item("CobrarTxAdm_prc")
                     If Not IsDBNull(row.Item("Cap_Prc")) Then .cap = row.Item("Cap_Prc")
                     If Not IsDBNull(row.Item("CapCorrecaoAtr_Prc")) Then .capCorrecaoAtraso = row.Item("CapCorrecaoAtr_Prc")
