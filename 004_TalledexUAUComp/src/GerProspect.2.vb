@@ -40,7 +40,7 @@ Partial Public Class GerProspect
 
 			' The generated query is wrapped as a derived table aliased by QuerySource, so the
 			' caller can address its columns by that name.
-			Return ProspMain.LoadSqlRecordset("SELECT * FROM (" & ProspMain.Query.GenerateSQL("AND") & ") As " & ProspMain.QuerySource, Nothing, CommandType.Text)
+			Return ProspMain.ExecuteSqlParameter("SELECT * FROM (" & ProspMain.Query.GenerateSQL("AND") & ") As " & ProspMain.QuerySource, ProspMain.Query.QueryParameters, CommandType.Text)
 
 		Catch ex As Exception
 			Throw

@@ -1153,4 +1153,15 @@ Public Class ProspectTests
         Dim grupos = JArray.Parse(api.Postar("Prospect/ConsultarGrupoDeRelacionamentoDeUmaEmpresaObra", "{""num_prosp"":29190,""empresa"":29190,""obra"":""A2919"",""enum_visao"":2}"))(0)("ProspectGrupoRelacionamento").Skip(1)
         Assert.Equal({"29190 Compra 29190", "29191 Aluguel 29191"}, grupos.Select(Function(g) $"{g("NumGrlc_pgr")} {g("Descr_grlc")}"))
     End Sub
+
+    ''' <summary>The prospects of one responsible (Hierarquia) come back, only those of that responsible.</summary>
+    <Fact>
+    Public Sub ProspectsDoResponsavelSaoConsultados()
+        api.Executar("INSERT INTO CanalComunicacao (Num_Ccm, Descr_Ccm, AtInat_Ccm) VALUES (29610, 'Site', 0)")
+        api.Executar("INSERT INTO Pessoas (Cod_pes, Nome_pes) VALUES (29615, 'Rosa 29615'), (29616, 'Davi 29616')")
+        api.Executar("INSERT INTO Prospect (Num_ppt, Nome_ppt, Tipo_ppt, DataCad_ppt, UsrCad_ppt, NumCcm_ppt, CodPesRespons_ppt) VALUES " &
+                     "(29610, 'Ana 29610', 0, '2024-05-02', 'ANA', 29610, 29615), (29611, 'Rui 29611', 0, '2024-05-02', 'ANA', 29610, 29616)")
+        Dim prospects = CType(JArray.Parse(api.Postar("Prospect/ConsultarProspect", "{""enum_opcao"":0,""codigo_prospect"":""29615"",""enum_visao"":2,""permissao"":false}"))(0), JObject)("Prospect").Skip(1)
+        Assert.Equal({29610}, prospects.Select(Function(p) CInt(p("Num_ppt"))))
+    End Sub
 End Class
