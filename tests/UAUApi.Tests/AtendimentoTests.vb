@@ -241,27 +241,17 @@ Public Class AtendimentoTests
         Assert.Contains("Novo valor: Texto novo 14003", mensagem)
     End Sub
 
-    ''' <summary>The API login's open pendencies: ConsultarPendenciasUsuarioDestino lists all of them, ConsultarPendenciasUsuarioLogadoPorData those expected within the period; resolved ones are left out.</summary>
+    ''' <summary>The API login's open pendencies: ConsultarPendenciasUsuarioDestino lists all of them, ConsultarPendenciasUsuarioLogadoPorData those expected within the period, its last day at any hour; resolved ones are left out.</summary>
     <Fact>
     Public Sub PendenciasDoUsuarioDaApi()
         api.Executar("INSERT INTO Pendencia (QuemR_Pen, QdoL_pen, Num_pen, Desc_pen, QuemL_pen, DtPrev_pen, Status_pen, ComEmail_pen, NumDoc_pen, Empresa_pen) VALUES " &
-            "('', '2026-10-14 08:00:00', 1, 'Marco 14010', 'lanc14', '2031-03-10', 0, 0, '', 1), ('', '2026-10-14 08:00:00', 2, 'Abril 14011', 'lanc14', '2031-04-10', 0, 0, '', 1), " &
+            "('', '2026-10-14 08:00:00', 1, 'Marco 14010', 'lanc14', '2031-03-31 14:00:00', 0, 0, '', 1), ('', '2026-10-14 08:00:00', 2, 'Abril 14011', 'lanc14', '2031-04-01', 0, 0, '', 1), " &
             "('', '2026-10-14 08:00:00', 3, 'Resolvida 14012', 'lanc14', '2031-03-12', 1, 0, '', 1)")
         Dim minhas = Function(rota As String, corpo As String) String.Join("|", JArray.Parse(api.Postar("Atendimento/" & rota, corpo))(0)("Pendencia").Skip(1).
             Select(Function(l) CStr(l("Desc_pen"))).Where(Function(d) d.EndsWith(" 14010") OrElse d.EndsWith(" 14011") OrElse d.EndsWith(" 14012")).OrderBy(Function(d) d))
 
         Assert.Equal("Abril 14011|Marco 14010", minhas("ConsultarPendenciasUsuarioDestino", "{}"))
         Assert.Equal("Marco 14010", minhas("ConsultarPendenciasUsuarioLogadoPorData", "{""data_ini"":""2031-03-01T00:00:00"",""data_fim"":""2031-03-31T00:00:00""}"))
-    End Sub
-
-    ''' <summary>A pendency expected on the last day of the period, at any hour of that day, is listed among those expected within the period.</summary>
-    <Fact>
-    Public Sub PendenciaPrevistaNoUltimoDiaDoPeriodoComHora()
-        api.Executar("INSERT INTO Pendencia (QuemR_Pen, QdoL_pen, Num_pen, Desc_pen, QuemL_pen, DtPrev_pen, Status_pen, ComEmail_pen, NumDoc_pen, Empresa_pen) VALUES " &
-            "('', '2026-12-16 08:00:00', 21330, 'Ultimo dia 21330', 'lanc21', '2031-06-30 14:00:00', 0, 0, '', 1), ('', '2026-12-16 08:00:00', 21331, 'Dia seguinte 21331', 'lanc21', '2031-07-01 00:00:00', 0, 0, '', 1)")
-
-        Assert.Equal("Ultimo dia 21330", String.Join("|", JArray.Parse(api.Postar("Atendimento/ConsultarPendenciasUsuarioLogadoPorData", "{""data_ini"":""2031-06-01T00:00:00"",""data_fim"":""2031-06-30T00:00:00""}"))(0)("Pendencia").Skip(1).
-            Select(Function(l) CStr(l("Desc_pen"))).Where(Function(d) d.EndsWith(" 21330") OrElse d.EndsWith(" 21331"))))
     End Sub
 
     ''' <summary>ConsultarPendenciasUsuarioDestino also lists the open pendencies of the department's representative, and leaves out the ones they resolved.</summary>

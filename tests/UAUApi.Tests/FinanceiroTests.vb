@@ -39,7 +39,7 @@ Public Class FinanceiroTests
                      contas.Select(Function(c) $"{c("Numero_banco")} {c("Conta_banco")} {c("Descri_banco")} {c("Convenio_cnv")}").OrderBy(Function(c) c))
     End Sub
 
-    ''' <summary>The bank's payment forms of the catalogue, of one form group or of all when the group is 0.</summary>
+    ''' <summary>The bank's payment forms of the catalogue, of one form group or of all when the group is 0; bank 453 has all five it lists, its administrative cheque (92) the last.</summary>
     <Fact>
     Public Sub FormasDePagamentoDoBancoPorGrupo()
         Dim formas = JArray.Parse(api.Postar("Financeiro/ConsultarFormasPagamento", "{""CodigoTipo"":2,""Banco"":""246""}"))
@@ -48,6 +48,8 @@ Public Class FinanceiroTests
         Dim todas = JArray.Parse(api.Postar("Financeiro/ConsultarFormasPagamento", "{""Banco"":""246""}"))
         Assert.Equal({"05 TED 0 True", "13 0 False", "19 1 False", "30 2 False", "31 2 False"},
                      todas.Select(Function(f) $"{f("FormaPgtoEletronico")} {If(CStr(f("FormaPgtoEletronico")) = "05", CStr(f("Descricao")) & " ", "")}{f("Tipo")} {f("HabilitarRiscoSacado")}"))
+        Assert.Equal({"1", "2", "4", "8", "92 CHEQUE ADM/DTVM"}, JArray.Parse(api.Postar("Financeiro/ConsultarFormasPagamento", "{""Banco"":""453""}")).
+            Select(Function(f) If(CStr(f("FormaPgtoEletronico")) = "92", $"92 {f("Descricao")}", CStr(f("FormaPgtoEletronico")))))
     End Sub
 
     ''' <summary>
@@ -81,15 +83,6 @@ Public Class FinanceiroTests
         Dim config = JArray.Parse(api.Postar("Financeiro/ConsultarConfiguracaoPadraoPgto", "{""empresa"":13000,""obra"":""O1300"",""banco"":""13000""}"))
 
         Assert.Equal({"05 Remessa 3", "30 Remessa 1"}, config.Select(Function(c) $"{c("FormaPagamento")} {c("TipoEmissaoPadrao")} {c("TipoPagamento")}"))
-    End Sub
-
-    ''' <summary>The catalogue's payment forms of bank 453 are all five it lists, its administrative cheque (92) the last.</summary>
-    <Fact>
-    Public Sub FormasDePagamentoDoBanco453ComChequeAdministrativo()
-        Dim formas = JArray.Parse(api.Postar("Financeiro/ConsultarFormasPagamento", "{""Banco"":""453""}"))
-
-        Assert.Equal({"1", "2", "4", "8", "92 CHEQUE ADM/DTVM"},
-                     formas.Select(Function(f) If(CStr(f("FormaPgtoEletronico")) = "92", $"92 {f("Descricao")}", CStr(f("FormaPgtoEletronico")))))
     End Sub
 
     ''' <summary>The catalogue's payment forms of a group with no bank asked come from every bank that has forms of that group.</summary>
