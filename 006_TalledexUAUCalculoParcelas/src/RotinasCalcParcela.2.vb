@@ -417,7 +417,7 @@ Partial Public Class RotinasCalcParcela
 
                 dtmInicJuros = p_dtmDataJurosParc
                 If lngMesesCorr > 0 Then
-                    dtmInicJuros = p_dtmDataResiduo
+                    dtmInicJuros = p_dtmDataResiduo.AddMonths(-1)
                     dtmInicJuros = dtmInicJuros.AddMonths(lngMesesCorr * p_lngMeses)
 
                     ' Overrides the second-interest date only when the row left DataSegJuros_prc
