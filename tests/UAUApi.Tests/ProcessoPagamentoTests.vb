@@ -133,6 +133,26 @@ Public Class ProcessoPagamentoTests
         Assert.Equal("D|D", api.Executar("SELECT MIN(Conf_Proc) + '|' + MAX(Conf_Proc) FROM Parc_Proc WHERE Empresa_proc = 31205"))
     End Sub
 
+    ''' <summary>
+    ''' An installment whose value another user approved meanwhile (already V), or whose approval another user took off (no
+    ''' V), is answered as not confirmed with that reason, and keeps its mark.
+    ''' </summary>
+    <Fact>
+    Public Sub ValorJaAprovadoOuDesaprovadoPorOutroUsuarioNaoEConfirmado()
+        api.Permitir("FIV")
+        api.Executar("INSERT INTO Empresas (Codigo_emp, Desc_emp) VALUES (13250, 'Empresa 13250')")
+        api.Executar("INSERT INTO Dados_Proc (Empresa_proc, Obra_Proc, Num_Proc, TipoDoc_Proc, Contrato_Proc) VALUES (13250, 'V1325', 1, 1, 0), (13250, 'V1325', 2, 1, 0)")
+        api.Executar("INSERT INTO Parc_Proc (Empresa_proc, Obra_Proc, Num_Proc, NumParc_Proc, StatusParc_proc, ValorParc_Proc, AcrescParc_Proc, DescParc_Proc, Conf_Proc) VALUES " &
+                     "(13250, 'V1325', 1, 1, 0, 1000, 0, 0, 'DV'), (13250, 'V1325', 2, 1, 0, 1000, 0, 0, 'Q')")
+        Dim parcela = Function(processo As Integer, aprovar As Boolean) New With {.codigoEmpresaValue = 13250, .codigoObraValue = "V1325", .numeroProcessoValue = processo,
+            .numeroParcelaValue = 1, .confirmarAprovacaoValue = aprovar, .codigoDepartamentoValue = ""}
+
+        Dim recusas = JArray.Parse(api.Postar("ProcessoPagamento/AlterarProcessoPagamentoV", Newtonsoft.Json.JsonConvert.SerializeObject(New With {.processospagamentos_a_aprovar = {parcela(1, True), parcela(2, False)}})))
+
+        Assert.Equal({"1 Já foi aprovado por outro usuário", "2 A parcela já foi desaprovada por outro usuário"}, recusas.Select(Function(r) $"{r("numeroProcessoValue")} {r("mensagemInconsistencia")}"))
+        Assert.Equal("DV|Q", api.Executar("SELECT MIN(Conf_Proc) + '|' + MAX(Conf_Proc) FROM Parc_Proc WHERE Empresa_proc = 13250"))
+    End Sub
+
     ''' <summary>A blank payment remark clears the installment's remark.</summary>
     <Fact>
     Public Sub ObservacaoEmBrancoLimpaADaParcela()

@@ -57,6 +57,14 @@ Namespace ProcessoPagamento
                     If GerProcessoPagamento.ValidarPermissaoDvqValor(usuarioLogado, processo.codigoEmpresaValue, processo.codigoObraValue, processo.numeroProcessoValue, permissao, processo.codigoDepartamentoValue) Then
                         Call GerProcessoPagamento.ValidarPermissaoDvqValorParcela(usuarioLogado, processo.codigoEmpresaValue, processo.codigoObraValue, processo.numeroProcessoValue, processo.numeroParcelaValue)
 
+                        If GerProcessoPagamento.MensagemDeValidacao.Equals("") Then
+                            If processo.confirmarAprovacaoValue = True Then
+                                Call GerProcessoPagamento.AprovarPermissaoDvqValor(usuarioLogado, processo.codigoEmpresaValue, processo.codigoObraValue, processo.numeroProcessoValue, processo.numeroParcelaValue)
+                            Else
+                                Call GerProcessoPagamento.DesaprovarPermissaoDvqValor(usuarioLogado, processo.codigoEmpresaValue, processo.codigoObraValue, processo.numeroProcessoValue, processo.numeroParcelaValue)
+                            End If
+                        End If
+
                         If Not GerProcessoPagamento.MensagemDeValidacao.Equals("") Then
                             Dim retornoProcQueNãoForamConfirmados = New retornoProcQueNaoForamConfirmados
                             retornoProcQueNãoForamConfirmados.codigoEmpresaValue = processo.codigoEmpresaValue
@@ -65,10 +73,6 @@ Namespace ProcessoPagamento
                             retornoProcQueNãoForamConfirmados.mensagemInconsistencia = GerProcessoPagamento.MensagemDeValidacao
 
                             processosNaoConfirmados.Add(retornoProcQueNãoForamConfirmados)
-                        ElseIf processo.confirmarAprovacaoValue = True Then
-                            Call GerProcessoPagamento.AprovarPermissaoDvqValor(usuarioLogado, processo.codigoEmpresaValue, processo.codigoObraValue, processo.numeroProcessoValue, processo.numeroParcelaValue)
-                        Else
-                            Call GerProcessoPagamento.DesaprovarPermissaoDvqValor(usuarioLogado, processo.codigoEmpresaValue, processo.codigoObraValue, processo.numeroProcessoValue, processo.numeroParcelaValue)
                         End If
                     Else
                         Dim retornoProcQueNãoForamConfirmados = New retornoProcQueNaoForamConfirmados
