@@ -54,8 +54,8 @@ Public Class AmbienteCalcVendas
     End Sub
 
     ''' <summary>
-    ''' Loads the index plan of proposal numeroProposta as the plan of sale numeroProposta of
-    ''' company 0 and an empty project.
+    ''' Loads the index plan of proposal numeroProposta as the plan of sale numeroProposta of the
+    ''' proposal's company and project, the keys its installment rows carry.
     ''' </summary>
     Public Sub CarregarPlanoIndexadorDaProposta(numeroProposta As Integer)
         Dim plano As New PropostaPlanoIndexador
@@ -63,8 +63,10 @@ Public Class AmbienteCalcVendas
         plano.Query.AddOrderBy("GrupoIdx_ppi", Talledex.UAU.DAL.WhereParameter.Dir.ASC)
         plano.Query.AddOrderBy("Data_ppi", Talledex.UAU.DAL.WhereParameter.Dir.ASC)
         If Not plano.Query.Load() Then Exit Sub
+        Dim proposta As New PropostaVenda
+        proposta.LoadByPrimaryKey(numeroProposta)
         Do While Not plano.DefaultView.EOF
-            GlobaisParcelas.GetGerPlanoIndexador.AddItemPlanoParcela(plano.Data_ppi, plano.CodIdx_ppi, plano.GrupoIdx_ppi, TipoIndice(plano.CodIdx_ppi), 0, "", numeroProposta)
+            GlobaisParcelas.GetGerPlanoIndexador.AddItemPlanoParcela(plano.Data_ppi, plano.CodIdx_ppi, plano.GrupoIdx_ppi, TipoIndice(plano.CodIdx_ppi), proposta.Empresa_pven, proposta.Obra_pven, numeroProposta)
             plano.MoveNext()
         Loop
     End Sub
