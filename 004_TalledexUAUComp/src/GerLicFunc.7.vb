@@ -102,7 +102,7 @@ Partial Public Class GerLicFunc
                         '============================================================================================
                         If tabAfastamentos.NumAnt_LF <> 0 Then
                             'CALCULO DE DATA INICIAL
-                            QtdeDepAuxMat = objGerLicFunc.RetornaDiasAfasPagoEmpresa(CInt(tabAfastamentos.GetColumn("NumCapRH_LF")), CInt(tabAfastamentos.GetColumn("NumAnt_LF")), CInt(tabAfastamentos.GetColumn("NumMotAnt_LF")))
+                            QtdeDepAuxMat = objGerLicFunc.RetornaDiasAfasPagoEmpresa(CInt(tabAfastamentos.GetColumn("NumCapRhAnt_LF")), CInt(tabAfastamentos.GetColumn("NumAnt_LF")), CInt(tabAfastamentos.GetColumn("NumMotAnt_LF")))
                             ' For a continuation of an earlier leave, the days the employer
                             ' already paid on the earlier one move the start back. With 5 days
                             ' already paid, a start on the 18th becomes the 13th. The start is
@@ -251,7 +251,7 @@ Partial Public Class GerLicFunc
                         ' QtdeDepAux is reset to 0 on every row, so a leave without a predecessor
                         ' never inherits the previous row's value.
                         If tabAfastamentos.NumAnt_LF <> 0 Then
-                            QtdeDepAux = objGerLicFunc.RetornaDiasAfasPagoEmpresa(CInt(tabAfastamentos.GetColumn("NumCapRH_LF")), CInt(tabAfastamentos.GetColumn("NumAnt_LF")), CInt(tabAfastamentos.GetColumn("NumMotAnt_LF")))
+                            QtdeDepAux = objGerLicFunc.RetornaDiasAfasPagoEmpresa(CInt(tabAfastamentos.GetColumn("NumCapRhAnt_LF")), CInt(tabAfastamentos.GetColumn("NumAnt_LF")), CInt(tabAfastamentos.GetColumn("NumMotAnt_LF")))
 
                         End If
 

@@ -148,4 +148,32 @@ Public Class FolhaTests
 
         Assert.Equal({"Dias alocados maior que a quantidade de dias no mês. Dias não trabalhados: 31. Dias já alocados: 0"}, recusas.Select(Function(r) String.Join("|", r("Motivo"))))
     End Sub
+
+    ''' <summary>
+    ''' A leave continuing one the employee had under the record before a transfer counts the employer days that earlier leave
+    ''' already paid: of the motive's 15, 11 were paid before, so the leave from 20 May is the employer's for 4 days and social
+    ''' security's from 24 May. With May's employer days taken as worked, 8 days are not worked and 24 allocated days are
+    ''' refused; with June's social security days taken as worked, no day is and 28 allocated days are saved.
+    ''' </summary>
+    <Fact>
+    Public Sub AfastamentoContinuadoDeOutroRegistroDescontaOsDiasJaPagos()
+        api.Permitir("FLALOCACAOMAODEOBRA")
+        api.Executar("INSERT INTO Empresas (Codigo_emp, Desc_emp, CGC_emp) VALUES (10200, 'Folha 10200', '10200000100')")
+        api.Executar("INSERT INTO EmpRH (Empresa_erh, DataUltMes_erh) VALUES (10200, '2024-04-01')")
+        api.Executar("INSERT INTO Obras (Empresa_obr, Cod_obr, Descr_obr) VALUES (10200, 'A102', 'Sede')")
+        api.Executar("INSERT INTO ObrUsr (Emp_uo, Obr_uo, Usr_uo) VALUES (10200, 'A102', '')")
+        api.Executar("INSERT INTO LotacaoTributaria (Num_LotTrib, EmpObr_LotTrib, CodObr_LotTrib, DataInicio_LotTrib) VALUES (10200, 10200, 'A102', '2020-01-01')")
+        api.Executar("INSERT INTO CapRhAlocacaoConfig (Num_CapRhAlocC, Empresa_CapRhAlocC, AlocacaoDiasTrabDesc_CapRhAlocC, DataInicio_CapRhAlocC, DataTermino_CapRhAlocC) VALUES (10200, 10200, 16, '2024-05-01', '2024-05-31'), (10201, 10200, 128, '2024-06-01', NULL)")
+        api.Executar("INSERT INTO CapacitacaoRH (Num_CapRH, CodPes_CapRH, Empresa_CapRH, Obra_CapRH, MatFunc_CapRH, DtAdimissao_CapRH) VALUES (10200, 10200, 10201, 'A102', '10200', '2020-01-01'), (10201, 10200, 10200, 'A102', '10201', '2020-01-01')")
+        api.Executar("INSERT INTO MotivoLic (NumMot_MotL, Descricao_MotL, DiasIden_MotL, CodMotAfast_MotL) VALUES (10200, 'Doença', 15, '03')")
+        api.Executar("INSERT INTO LicFunc (NumCapRH_LF, Num_LF, NumMot_LF, DataIni_LF, DataRet_LF, QtdeDiasEmpresa_LF) VALUES (10200, 3, 10200, '2024-02-01', '2024-02-11', 11)")
+        api.Executar("INSERT INTO LicFunc (NumCapRH_LF, Num_LF, NumMot_LF, DataIni_LF, QtdeDiasEmpresa_LF, NumCapRhAnt_LF, NumAnt_LF, NumMotAnt_LF) VALUES (10201, 1, 10200, '2024-05-20', 4, 10200, 3, 10200)")
+        Dim item = Function(mes As String, dias As Integer) $"{{""CodEmpresaLotacao"":10200,""Matricula"":""10201"",""MesFolha"":""{mes}"",""CodEmpresaAlocacao"":10200,""CodObraAlocacao"":""A102"",""QtdeAlocada"":{dias}}}"
+
+        Dim recusas = JArray.Parse(api.Postar("Folha/GravarAlocacaoMaoObra", $"{{""ListaAlocacao"":[{item("2024-05-17", 24)},{item("2024-06-17", 28)}]}}"))
+
+        Assert.Equal({"24 Dias alocados maior que a quantidade de dias no mês. Dias não trabalhados: 8. Dias já alocados: 0"},
+                     recusas.Select(Function(r) $"{r("QtdeAlocada")} {String.Join("|", r("Motivo"))}"))
+        Assert.Equal("2024-06-01 28", CStr(api.Executar("SELECT CONVERT(VARCHAR(10), DataFolha_CapRhAloc, 120) + ' ' + CAST(CAST(Qtde_CapRhAloc AS INT) AS VARCHAR(5)) FROM CapRhAlocacao WHERE NumCapRh_CapRhAloc = 10201")))
+    End Sub
 End Class
