@@ -208,13 +208,12 @@ Partial Public Class GerPedidos
             Dim ObjJusPadrao As New JustificativasPadrao
 
             With ObjJusPadrao
-                ' Only types 0 to 4 get a label here. Type 5 and above show as the bare number,
-                ' unlike BuscarJustificativaPadraoAtivaPorTipo, which also labels type 5.
                 .Query.AddResultExpression("CASE WHEN Tipo_jp = 0 THEN '0 - Exclusão/Reprovação de itens do pedido' " &
                                      "     WHEN Tipo_jp = 1 THEN '1 - Reativação de itens do pedido' " &
                                      "     WHEN Tipo_jp = 2 THEN '2 - Aprovação fora da sequência' " &
                                      "     WHEN Tipo_jp = 3 THEN '3 - Aprovação de controle físico/financeiro' " &
                                      "     WHEN Tipo_jp = 4 THEN '4 - Aplicação de material' " &
+                                     "     WHEN Tipo_jp = 5 THEN '5 - Pagamento fat. direto' " &
                                      "     ELSE CONVERT(VARCHAR(2),Tipo_jp) END ", "DescTipoJustificativa")
 
                 ' A Status of 0 or 1 filters on AtivoInativo_jp. Any Status of 2 or more returns

@@ -30,6 +30,15 @@ Public Class JustificativaPadraoTests
         Assert.Equal({"Motivo 12020 A / 1 - Reativação de itens do pedido", "Motivo 12020 B / 3 - Aprovação de controle físico/financeiro"}, porStatus(2))
     End Sub
 
+    ''' <summary>The standard justifications by status name a direct-billing payment one (type 5) by its type, as those of one type do.</summary>
+    <Fact>
+    Public Sub JustificativasPorStatusNomeiamOTipoPagamentoFatDireto()
+        api.Executar("INSERT INTO JustificativasPadrao (Descricao_jp, AtivoInativo_jp, Tipo_jp) VALUES ('Vencimento 14050', 0, 5)")
+
+        Assert.Equal({"Vencimento 14050 / 5 - Pagamento fat. direto"}, JArray.Parse(api.Postar("JustificativaPadrao/RetornarJustificativasPadraoPorStatus", "{""status"":0}")).
+            Where(Function(j) CStr(j("Descricao_jp")).Contains("14050")).Select(Function(j) CStr(j("Descricao_jp")) & " / " & CStr(j("DescTipoJustificativa"))))
+    End Sub
+
     ''' <summary>
     ''' The active standard justifications of a type, as a data set, each with its type's name; an inactive one of the type
     ''' and an active one of another type are left out.
