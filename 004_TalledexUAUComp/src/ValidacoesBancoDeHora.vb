@@ -995,10 +995,7 @@ Imports System.Text
                 End If
 
                 'Validação-08: Não pode Inserir, Excluir ou Alterar lançamento de diário, caso a Data de admissão do funcionário seja superior que mês folha
-                If CDate(gerCapacitacao.ConsultarCapacitacaoRHPelaChave(dadosLancamentoBancoHoras.NumCapRH).DtAdimissao_CapRH) > ConversaoDatas.ObterPrimeirotDiaDoMes(dadosLancamentoBancoHoras.MesFolha, False) Then
-                    ' The admission date is compared with the first day of the month, so a hire in
-                    ' the middle of a month blocks that month. An admission on 10 May, against
-                    ' May, gives 10 May > 1 May.
+                If CDate(gerCapacitacao.ConsultarCapacitacaoRHPelaChave(dadosLancamentoBancoHoras.NumCapRH).DtAdimissao_CapRH) > ConversaoDatas.ObterUltimoDiaDoMes(CDate(dadosLancamentoBancoHoras.MesFolha), False) Then
                     mensagemValidacao = mensagemValidacao & String.Format("- O funcionário {0} não pode ter lançamentos antes da data de admissão.", dadosLancamentoBancoHoras.CodFuncionario) & vbCrLf
                 End If
             End If

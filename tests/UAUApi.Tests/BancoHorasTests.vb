@@ -147,4 +147,22 @@ Public Class BancoHorasTests
 
         Assert.Equal("59201 59211", CStr(api.Executar("SELECT GROUP_CONCAT(NumCapRh_CapRhBH, ' ') FROM (SELECT NumCapRh_CapRhBH FROM CapRHBancoHoras WHERE NumCapRh_CapRhBH IN (59201, 59211) ORDER BY 1)")))
     End Sub
+
+    ''' <summary>An employee admitted in the middle of the payroll month may enter hours in that month: an entry for May of one admitted on 10 May is stored.</summary>
+    <Fact>
+    Public Sub LancamentoNoMesDaAdmissaoGravado()
+        api.Permitir("FLMOVBANCOHORA")
+        api.Executar("INSERT INTO Pessoas (Cod_pes, Nome_pes) VALUES (10210, 'CAIO DO BANCO')")
+        api.Executar("INSERT INTO EmpRH (Empresa_erh, DataUltMes_erh) VALUES (10210, '2024-04-01')")
+        api.Executar("INSERT INTO CapacitacaoRH (Num_CapRH, CodPes_CapRH, Empresa_CapRH, Obra_CapRH, MatFunc_CapRH, CodPesSind_CapRh, CodSitF_CapRH, DtAdimissao_CapRH) " &
+                     "VALUES (10211, 10210, 10210, 'B1021', '10210', 10212, '0', '2024-05-10')")
+        api.Executar("INSERT INTO BancoHoraSindicato (CodBch_bhs, CodSind_bhs, CodEmp_bhs, DataInicio_bhs) VALUES (10213, 10212, 10210, '2024-01-01')")
+
+        Dim resposta = api.Cliente.PostAsync("api/v1/BancoHoras/LancarBancoHorasFuncionario", New StringContent(
+            "{""ListaBancoHoras"":[{""Empresa"":10210,""Obra"":""B1021"",""Tipo"":0,""Matricula"":10210,""MesFolha"":""01/05/2024""," &
+            """HorasMinutosLanc"":""02:30"",""DataLancamento"":""2024-05-20T08:00:00""}]}", Text.Encoding.UTF8, "application/json")).Result
+
+        Assert.Equal(HttpStatusCode.OK, resposta.StatusCode)
+        Assert.Equal(2.5, CDbl(api.Executar("SELECT Quantidade_CapRhBH FROM CapRHBancoHoras WHERE NumCapRh_CapRhBH = 10211")))
+    End Sub
 End Class
