@@ -365,6 +365,27 @@ Public Class PessoasTests
     End Sub
 
     ''' <summary>
+    ''' An import refused for a person's data names that person (name - CPF) in each fault it reports: the CPF whose check
+    ''' digits do not match and the sex outside 0 and 1.
+    ''' </summary>
+    <Fact>
+    Public Sub ImportacaoRecusadaIdentificaAPessoa()
+        api.Permitir("OBIMPORTADADOS")
+        api.Permitir("GECLI")
+        Dim xml = "<PessoaXSD><Pessoa><Descricao>Pessoa 10900</Descricao><FisJur>0</FisJur><CpfCnpj><Cpf>10900109001</Cpf></CpfCnpj>" &
+            "<Endereco>Rua 10900</Endereco><Numero>10</Numero><Setor>Centro</Setor><Uf>GO</Uf><Cidade>Goiania</Cidade><HabilitaRiscoSacado>0</HabilitaRiscoSacado>" &
+            "<Codigo>0</Codigo><Telefones/><PessoaJuridica/><PessoaFisica><Sexo>9</Sexo><Valor>0</Valor></PessoaFisica></Pessoa></PessoaXSD>"
+        Dim resposta = api.Cliente.PostAsync("api/v1/Pessoas/ImportarDadosPessoasParaUau",
+            New StringContent(JsonConvert.SerializeObject(New With {.xml = xml}), Text.Encoding.UTF8, "application/json")).Result
+        Dim texto = resposta.Content.ReadAsStringAsync().Result
+
+        Assert.Equal(Net.HttpStatusCode.BadRequest, resposta.StatusCode)
+        Assert.Contains("Identificação do Registro: Pessoa 10900 - 10900109001O número do", texto)
+        Assert.Contains("Identificação do Registro: Pessoa 10900 - 10900109001(''Sexo''", texto)
+        Assert.Equal(0, CInt(api.Executar("SELECT COUNT(*) FROM Pessoas WHERE Cpf_pes = '10900109001'")))
+    End Sub
+
+    ''' <summary>
     ''' A bank account is refused with all its faults at once (no check digit, letters in the agency, an unknown bank and
     ''' person), when the person holds it already, and with automatic debit at a bank other than the four that allow it.
     ''' While the default account is in a shared collection no other account is made the default, nor is that one deleted;

@@ -285,7 +285,6 @@ Public Class GerPessoasImpDados
         Dim configGerais As Repositorio.ConfigGerais = New Repositorio.ConfigGerais()
 
         Try
-            Lista.Identificacao = pes.Nome_pes + " - " + pes.Cpf_pes
 
             ' In VB a Nothing string equals String.Empty, so only a non-blank InscrEst_pes makes
             ' the state registration field mandatory.
@@ -297,6 +296,7 @@ Public Class GerPessoasImpDados
             ' which ListaDeCamposImportPessoa adds its fields; adding or moving a field there
             ' shifts every rule after it.
             Lista = ListaDeCamposImportPessoa(pes)
+            Lista.Identificacao = pes.Nome_pes + " - " + pes.Cpf_pes
 
             With Lista
                 'Nome Pessoa
@@ -345,9 +345,9 @@ Public Class GerPessoasImpDados
         Dim Lista As New GerPessoasImpDados.Campos()
 
         Try
-            Lista.Identificacao = pesVenda.Nome_pes + " - " + pesVenda.Cpf_pes
 
             Lista = ListaDeCamposImportPessoaVenda(pesVenda)
+            Lista.Identificacao = pesVenda.Nome_pes + " - " + pesVenda.Cpf_pes
 
             Lista.PreencherCampo(Lista.ListaCampo(0), New Campo(Enumeradores.TipoDoCampo.Numerico, _PesVenda.Parameters.CodPes_pven.Size, False, False, Nothing))
             Lista.PreencherCampo(Lista.ListaCampo(1), New Campo(Enumeradores.TipoDoCampo.Numerico, _PesVenda.Parameters.RecebeBoletoCorreio_pven.Size, False, False, "0;1;"))
@@ -2443,7 +2443,6 @@ Public Class GerPessoasImpDados
         Dim PermiteEmBranco As Boolean = True
 
         Try
-            Lista.Identificacao = pesFis.Nome_pes + " - " + pesFis.Cpf_pes
 
             If Not pesFis.InscrEst_pes = String.Empty Then
                 PermiteEmBranco = False
@@ -2453,6 +2452,7 @@ Public Class GerPessoasImpDados
             ' depend on this order. 0 is Profissão, 6 Naturalidade, 7 UF Naturalidade, 8
             ' Nacionalidade, 12 UF Doc, and 13 and 14 are the currency and the income.
             Lista = ListaDeCamposImportPessoaFisica(pesFis)
+            Lista.Identificacao = pesFis.Nome_pes + " - " + pesFis.Cpf_pes
 
             With Lista
                 'NumPro_pf
@@ -2685,8 +2685,8 @@ Public Class GerPessoasImpDados
         Dim Lista As New GerPessoasImpDados.Campos()
 
         Try
-            Lista.Identificacao = pesJur.Nome_pes + " - " + pesJur.Cpf_pes
             Lista = ListaDeCamposImportPessoaJuridica(pesJur)
+            Lista.Identificacao = pesJur.Nome_pes + " - " + pesJur.Cpf_pes
 
             'Contato_pj
             Lista.PreencherCampo(Lista.ListaCampo(0), New Campo(Enumeradores.TipoDoCampo.Texto, _PesJur.Parameters.Contato_pj.Size, True, True, Nothing))
@@ -2973,11 +2973,11 @@ Public Class GerPessoasImpDados
         Dim Lista As New GerPessoasImpDados.Campos()
 
         Try
-            Lista.Identificacao = pesEnd.Nome_pes + " - " + pesEnd.Cpf_pes
             ' Indexes 0 to 9 follow the order in which ListaDeCamposImportPessoaEndereco adds
             ' fields. Indexes 10 and 11 exist only for the comercial address, which is why their
             ' rules are set only in that case.
             Lista = ListaDeCamposImportPessoaEndereco(pesEnd, tipoEndereco)
+            Lista.Identificacao = pesEnd.Nome_pes + " - " + pesEnd.Cpf_pes
 
             With Lista
                 'CodPes_pend
