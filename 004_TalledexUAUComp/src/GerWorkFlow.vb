@@ -723,6 +723,7 @@ Public Class GerWorkFlow
                 .Query.Distinct = True
                 .Query.AddResultExpression("Passo.*")
                 .Query.AddResultExpression("Pendencia.*")
+                .Query.AddResultExpression("PassoWorkflowPend.*")
 
                 ' Joins the pending steps of the same link whose step number equals a successor
                 ' found above ("NumSeq" alias). The LEFT join to Pendencia below then leaves the
@@ -1448,7 +1449,7 @@ Public Class GerWorkFlow
 #Region " Métodos Públicos Extra "
 
     ''' <summary>
-    ''' Returns True when any task linked to a step of this link has status 1 or 3.
+    ''' Returns True when any task linked to a step of this link has a status other than 1 or 3.
     ''' </summary>
     Public Function ExistePendenciasAtivasNoWorkflow(ByVal numVinculoTabWorkflow As Integer) As Boolean
 
