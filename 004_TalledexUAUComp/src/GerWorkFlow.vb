@@ -764,7 +764,7 @@ Public Class GerWorkFlow
                     pendenciaNovaInfo = New PendenciaInfo
 
                     pendenciaNovaInfo.QuemR_Pen = passosPend.DefaultView.Fields.Item(PassoWorkflowPend.ColumnNames.UsrResp_pwfp).Value
-                    pendenciaNovaInfo.QdoL_pen = Date.Now
+                    pendenciaNovaInfo.QdoL_pen = New Date(Now.Year, Now.Month, Now.Day, Now.Hour, Now.Minute, Now.Second)
 
                     ' Documents of the form "PESSOAS <code>" get the person's name in the
                     ' description. The code is read as the text after the first space.

@@ -514,4 +514,28 @@ Public Class AtendimentoTests
         Assert.Equal(CLng(num), CLng(api.Executar("SELECT NumPen_pwfp FROM PassoWorkflowPend WHERE NumVtwf_pwfp = 12400 AND NumPasso_pwfp = 2 AND QuemRPen_pwfp = 'wf124b'")))
         Assert.Equal(0L, CLng(api.Executar("SELECT COUNT(*) FROM Pendencia WHERE QuemR_Pen = 'wf124c'")))
     End Sub
+
+    ''' <summary>A workflow runs past its second step: resolving the pendency the second step was given, as it is stored, gives the third step's responsible a pendency.</summary>
+    <Fact>
+    Public Sub PendenciaGeradaPeloWorkflowLevaAoPassoSeguinte()
+        api.Executar("INSERT INTO Usuarios (Login_usr, Nome_usr, RepresentaGrupo_usr, RepresentaDepartamento_usr) VALUES ('wf125a', 'Passo 12501', 0, 0), ('wf125b', 'Passo 12502', 0, 0), ('wf125c', 'Passo 12503', 0, 0)")
+        api.Executar("INSERT INTO UsrProg (User_up, Prog_up, Atrib_up) VALUES ('wf125a', 'GEPENDEN', 126), ('wf125b', 'GEPENDEN', 126)")
+        api.Executar("INSERT INTO Pendencia (QuemR_Pen, QdoL_pen, Num_pen, Desc_pen, QuemL_pen, DtPrev_pen, Status_pen, ComEmail_pen, NumDoc_pen, Empresa_pen) " &
+            "VALUES ('wf125a', '2026-09-01 08:00:00', 1, 'IDENTIFICADOR: 12500', 'lanc125', '2026-09-03', 0, 0, '12500', 1)")
+        api.Executar("INSERT INTO PassoWorkflowPend (NumVtwf_pwfp, NumPasso_pwfp, UsrResp_pwfp, Obs_pwfp, ComEmail_pwfp, TempoTermino_pwfp, Decisao_pwfp, QuemRPen_pwfp, QdoLPen_pwfp, NumPen_pwfp) VALUES " &
+            "(12500, 1, 'wf125a', 'Vistoriar', 0, 2, 0, 'wf125a', '2026-09-01 08:00:00', 1), (12500, 2, 'wf125b', 'Orcar', 0, 2, 0, NULL, NULL, NULL), (12500, 3, 'wf125c', 'Executar', 0, 2, 0, NULL, NULL, NULL)")
+        api.Executar("INSERT INTO PassoWorkflowSeqPend (NumVtwf_pwsp, NumPasso_pwsp, Num_pwsp, NumSeq_pwsp, Caminho_pwsp) VALUES (12500, 1, 1, NULL, 0), (12500, 2, 1, 1, NULL), (12500, 3, 1, 2, NULL)")
+        Dim resolver = Sub(quem As String, qdoL As String, num As Integer)
+                           api.Postar("Atendimento/GerenciaManutencaoPendencia", "{""pend_info"":{""quemr_pen"":""" & quem & """,""qdol_pen"":""" & qdoL & """,""num_pen"":" & num & ",""desc_pen"":""IDENTIFICADOR: 12500"",""queml_pen"":""lanc125""," &
+                               """qdor_pen"":""2026-09-02T16:00:00"",""dtprev_pen"":""2026-09-03T00:00:00"",""status_pen"":1,""comemail_pen"":0,""numdoc_pen"":""12500"",""empresa_pen"":1}," &
+                               """pendobs_info"":{""num_pdo"":1,""quemrpen_pdo"":""" & quem & """,""qdolpen_pdo"":""" & qdoL & """,""numpen_pdo"":" & num & ",""usrcad_pdo"":""" & quem & """,""obs_pdo"":""Feito"",""datacad_pdo"":""2026-09-02T16:00:00"",""tipo_pdo"":0}," &
+                               """pendpasso_info"":{""quemrpen_ppwpr"":""" & quem & """,""qdolpen_ppwpr"":""" & qdoL & """,""numpen_ppwpr"":" & num & "}}")
+                       End Sub
+
+        resolver("wf125a", "2026-09-01T08:00:00", 1)
+        Dim qdoLSegundo = CDate(api.Executar("SELECT QdoLPen_pwfp FROM PassoWorkflowPend WHERE NumVtwf_pwfp = 12500 AND NumPasso_pwfp = 2"))
+        resolver("wf125b", qdoLSegundo.ToString("yyyy-MM-ddTHH:mm:ss.fff"), CInt(api.Executar("SELECT NumPen_pwfp FROM PassoWorkflowPend WHERE NumVtwf_pwfp = 12500 AND NumPasso_pwfp = 2")))
+        Assert.Equal(1L, CLng(api.Executar("SELECT COUNT(*) FROM Pendencia WHERE QuemR_Pen = 'wf125b' AND Status_pen = 1")))
+        Assert.Equal(1L, CLng(api.Executar("SELECT COUNT(*) FROM Pendencia WHERE QuemR_Pen = 'wf125c' AND Status_pen = 0 AND NumDoc_pen = '12500'")))
+    End Sub
 End Class
