@@ -230,7 +230,7 @@ Partial Public Class AtualizacaoInsumosEmLote
                     AtualizarInsumosGeral(_itemInsumoGeral)
                     ' The last argument is 0 when the code has no SGQ row in _listInsumosSGQInsert
                     ' and 1 otherwise. The comparison is case-sensitive.
-                    AtualizarInsumosSQG(_insumoModelo, _itemInsumoGeral.Cod_ins, If(_listInsumosSGQInsert.FindIndex(Function(x) x.CodInsumo_ins = _itemInsumoGeral.Cod_ins) = -1, 0, 1))
+                    AtualizarInsumosSQG(_insumosSGQ, _itemInsumoGeral.Cod_ins, If(_listInsumosSGQInsert.FindIndex(Function(x) x.CodInsumo_ins = _itemInsumoGeral.Cod_ins) = -1, 0, 1))
                 End If
 
                 ' Items in compositions are replaced only when the list-wide and permission checks

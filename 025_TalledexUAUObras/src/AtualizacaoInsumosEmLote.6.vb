@@ -162,7 +162,7 @@ Partial Public Class AtualizacaoInsumosEmLote
 
     End Function
 
-    Private Sub AtualizarInsumosSQG(insumosGeralModelo As InsumosGeralModelo, codigoInsumo As String, acao As Byte)
+    Private Sub AtualizarInsumosSQG(infoInsumosSGQ As InsumosSGQInfo, codigoInsumo As String, acao As Byte)
         ' acao 0 stages the row for insertion. Any other value stages it for update.
         Dim dtAlterarInserir As Object = If(acao = 0, _dtInserirInsumosSGQ, _dtAlterarInsumosSGQ)
 
@@ -171,14 +171,14 @@ Partial Public Class AtualizacaoInsumosEmLote
         ' An empty code is stored as 0.
         drInsumosSGQ("CodInsumo_ins") = If(String.IsNullOrEmpty(codigoInsumo), 0, codigoInsumo)
         ' Empty texts become DBNull, so the column is written as NULL instead of ''.
-        drInsumosSGQ("Crite_ins") = If(Not String.IsNullOrEmpty(insumosGeralModelo.criterioVerificacaoSGQ), insumosGeralModelo.criterioVerificacaoSGQ, DBNull.Value)
-        drInsumosSGQ("Especi_ins") = If(Not String.IsNullOrEmpty(insumosGeralModelo.especificacaoSGQ), insumosGeralModelo.especificacaoSGQ, DBNull.Value)
-        drInsumosSGQ("Iden_ins") = If(Not String.IsNullOrEmpty(insumosGeralModelo.identificacaoSGQ), insumosGeralModelo.identificacaoSGQ, DBNull.Value)
-        drInsumosSGQ("Orienta_ins") = If(Not String.IsNullOrEmpty(insumosGeralModelo.orientacaoSGQ), insumosGeralModelo.orientacaoSGQ, DBNull.Value)
-        drInsumosSGQ("Obs_ins") = If(Not String.IsNullOrEmpty(insumosGeralModelo.observacaoSGQ), insumosGeralModelo.observacaoSGQ, DBNull.Value)
+        drInsumosSGQ("Crite_ins") = If(Not String.IsNullOrEmpty(infoInsumosSGQ.Crite_ins), infoInsumosSGQ.Crite_ins, DBNull.Value)
+        drInsumosSGQ("Especi_ins") = If(Not String.IsNullOrEmpty(infoInsumosSGQ.Especi_ins), infoInsumosSGQ.Especi_ins, DBNull.Value)
+        drInsumosSGQ("Iden_ins") = If(Not String.IsNullOrEmpty(infoInsumosSGQ.Iden_ins), infoInsumosSGQ.Iden_ins, DBNull.Value)
+        drInsumosSGQ("Orienta_ins") = If(Not String.IsNullOrEmpty(infoInsumosSGQ.Orienta_ins), infoInsumosSGQ.Orienta_ins, DBNull.Value)
+        drInsumosSGQ("Obs_ins") = If(Not String.IsNullOrEmpty(infoInsumosSGQ.Obs_ins), infoInsumosSGQ.Obs_ins, DBNull.Value)
         ' A missing verification or FVM flag is written as 0, not NULL.
-        drInsumosSGQ("Verifi_ins") = If(Not insumosGeralModelo.verificacaoSGQ Is Nothing, insumosGeralModelo.verificacaoSGQ, 0)
-        drInsumosSGQ("Controlar_ins") = If(Not insumosGeralModelo.controlaFVM Is Nothing, insumosGeralModelo.controlaFVM, 0)
+        drInsumosSGQ("Verifi_ins") = If(Not infoInsumosSGQ.IsColumnNull("Verifi_ins"), infoInsumosSGQ.Verifi_ins, 0)
+        drInsumosSGQ("Controlar_ins") = infoInsumosSGQ.Controlar_ins
 
         dtAlterarInserir.Rows.Add(drInsumosSGQ)
     End Sub

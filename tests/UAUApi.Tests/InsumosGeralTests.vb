@@ -207,4 +207,18 @@ Public Class InsumosGeralTests
                    """ComposicoesSubstituir"":[{""codigoComposicao"":""""}]}]}")
         Assert.Equal("C23940 I23941|C23941 I23941", api.Executar("SELECT MIN(Comp_cins + ' ' + Ins_cins) + '|' + MAX(Comp_cins + ' ' + Ins_cins) FROM CompInsGeral WHERE Comp_cins IN ('C23940', 'C23941')"))
     End Sub
+
+    ''' <summary>A supply with quality (SGQ) data sent with its description alone keeps its quality data.</summary>
+    <Fact>
+    Public Sub DadosSGQMantidosAoAlterarSoADescricao()
+        api.Permitir("OBINSGER")
+        api.Executar("INSERT INTO ConfigGerais (Item_cfg, Configuracao_cfg, Valor_cfg) SELECT 'ConfGeral', 'WPreUnitCasasDec', '4' WHERE NOT EXISTS (SELECT 1 FROM ConfigGerais WHERE Item_cfg = 'ConfGeral' AND Configuracao_cfg = 'WPreUnitCasasDec')")
+        api.Executar("INSERT INTO InsumosGeral (Cod_ins, Descr_ins, AtInat_ins) VALUES ('I13560', 'Manta 13560', 0)")
+        api.Executar("INSERT INTO insumossgq (CodInsumo_ins, Especi_ins, Crite_ins, Verifi_ins, Controlar_ins) VALUES ('I13560', 'Norma 13560', 'Criterio 13560', 1, 1)")
+
+        api.Postar("InsumosGeral/AtualizarInsumosGeral", "{""listaInsumosAtualizar"":[{""codigo"":""I13560"",""descricao"":""Manta asfaltica 13560""}]}")
+
+        Assert.Equal("Manta asfaltica 13560", api.Executar("SELECT Descr_ins FROM InsumosGeral WHERE Cod_ins = 'I13560'"))
+        Assert.Equal("Norma 13560 Criterio 13560 1", api.Executar("SELECT ISNULL(Especi_ins, '') + ' ' + ISNULL(Crite_ins, '') + ' ' + CAST(Verifi_ins AS VARCHAR) FROM insumossgq WHERE CodInsumo_ins = 'I13560'"))
+    End Sub
 End Class
