@@ -494,30 +494,9 @@ Public Class AtendimentoTests
         Assert.Equal(25311, CInt(api.Executar("SELECT CodPes_atd FROM Atendimento WHERE CodCateg_atd = 'AT25311' AND Empresa_atd = 25311 AND Obra_atd = 'A2531'")))
     End Sub
 
-    ''' <summary>Resolving the pendency of a workflow's first step gives the second step's responsible a pendency, which the step keeps as its own; the third step waits for the second.</summary>
+    ''' <summary>Resolving a workflow step's pendency gives the next step's responsible an open pendency, which that step keeps as its own, and the step after none yet; resolving that pendency, as it is stored, gives the third step's responsible one in turn.</summary>
     <Fact>
-    Public Sub PendenciaResolvidaGeraAPendenciaDoProximoPasso()
-        api.Executar("INSERT INTO Usuarios (Login_usr, Nome_usr, RepresentaGrupo_usr, RepresentaDepartamento_usr) VALUES ('wf124a', 'Passo 12401', 0, 0), ('wf124b', 'Passo 12402', 0, 0), ('wf124c', 'Passo 12403', 0, 0)")
-        api.Executar("INSERT INTO UsrProg (User_up, Prog_up, Atrib_up) VALUES ('wf124a', 'GEPENDEN', 126)")
-        api.Executar("INSERT INTO Pendencia (QuemR_Pen, QdoL_pen, Num_pen, Desc_pen, QuemL_pen, DtPrev_pen, Status_pen, ComEmail_pen, NumDoc_pen, Empresa_pen) " &
-            "VALUES ('wf124a', '2026-09-01 08:00:00', 1, 'IDENTIFICADOR: 12400', 'lanc124', '2026-09-03', 0, 0, '12400', 1)")
-        api.Executar("INSERT INTO PassoWorkflowPend (NumVtwf_pwfp, NumPasso_pwfp, UsrResp_pwfp, Obs_pwfp, ComEmail_pwfp, TempoTermino_pwfp, Decisao_pwfp, QuemRPen_pwfp, QdoLPen_pwfp, NumPen_pwfp) VALUES " &
-            "(12400, 1, 'wf124a', 'Vistoriar', 0, 2, 0, 'wf124a', '2026-09-01 08:00:00', 1), (12400, 2, 'wf124b', 'Orcar', 0, 2, 0, NULL, NULL, NULL), (12400, 3, 'wf124c', 'Executar', 0, 2, 0, NULL, NULL, NULL)")
-        api.Executar("INSERT INTO PassoWorkflowSeqPend (NumVtwf_pwsp, NumPasso_pwsp, Num_pwsp, NumSeq_pwsp, Caminho_pwsp) VALUES (12400, 1, 1, NULL, 0), (12400, 2, 1, 1, NULL), (12400, 3, 1, 2, NULL)")
-
-        api.Postar("Atendimento/GerenciaManutencaoPendencia", "{""pend_info"":{""quemr_pen"":""wf124a"",""qdol_pen"":""2026-09-01T08:00:00"",""num_pen"":1,""desc_pen"":""IDENTIFICADOR: 12400"",""queml_pen"":""lanc124""," &
-            """qdor_pen"":""2026-09-02T16:00:00"",""dtprev_pen"":""2026-09-03T00:00:00"",""status_pen"":1,""comemail_pen"":0,""numdoc_pen"":""12400"",""empresa_pen"":1}," &
-            """pendobs_info"":{""num_pdo"":1,""quemrpen_pdo"":""wf124a"",""qdolpen_pdo"":""2026-09-01T08:00:00"",""numpen_pdo"":1,""usrcad_pdo"":""wf124a"",""obs_pdo"":""Vistoriado"",""datacad_pdo"":""2026-09-02T16:00:00"",""tipo_pdo"":0}," &
-            """pendpasso_info"":{""quemrpen_ppwpr"":""wf124a"",""qdolpen_ppwpr"":""2026-09-01T08:00:00"",""numpen_ppwpr"":1}}")
-        Dim num = api.Executar("SELECT Num_pen FROM Pendencia WHERE QuemR_Pen = 'wf124b' AND Status_pen = 0 AND NumDoc_pen = '12400' AND Desc_pen = 'IDENTIFICADOR: 12400' AND QuemL_pen = 'lanc124'")
-        Assert.NotNull(num)
-        Assert.Equal(CLng(num), CLng(api.Executar("SELECT NumPen_pwfp FROM PassoWorkflowPend WHERE NumVtwf_pwfp = 12400 AND NumPasso_pwfp = 2 AND QuemRPen_pwfp = 'wf124b'")))
-        Assert.Equal(0L, CLng(api.Executar("SELECT COUNT(*) FROM Pendencia WHERE QuemR_Pen = 'wf124c'")))
-    End Sub
-
-    ''' <summary>A workflow runs past its second step: resolving the pendency the second step was given, as it is stored, gives the third step's responsible a pendency.</summary>
-    <Fact>
-    Public Sub PendenciaGeradaPeloWorkflowLevaAoPassoSeguinte()
+    Public Sub CadaPendenciaResolvidaDoWorkflowGeraADoPassoSeguinte()
         api.Executar("INSERT INTO Usuarios (Login_usr, Nome_usr, RepresentaGrupo_usr, RepresentaDepartamento_usr) VALUES ('wf125a', 'Passo 12501', 0, 0), ('wf125b', 'Passo 12502', 0, 0), ('wf125c', 'Passo 12503', 0, 0)")
         api.Executar("INSERT INTO UsrProg (User_up, Prog_up, Atrib_up) VALUES ('wf125a', 'GEPENDEN', 126), ('wf125b', 'GEPENDEN', 126)")
         api.Executar("INSERT INTO Pendencia (QuemR_Pen, QdoL_pen, Num_pen, Desc_pen, QuemL_pen, DtPrev_pen, Status_pen, ComEmail_pen, NumDoc_pen, Empresa_pen) " &
@@ -533,8 +512,13 @@ Public Class AtendimentoTests
                        End Sub
 
         resolver("wf125a", "2026-09-01T08:00:00", 1)
+        Dim numSegundo = api.Executar("SELECT Num_pen FROM Pendencia WHERE QuemR_Pen = 'wf125b' AND Status_pen = 0 AND NumDoc_pen = '12500' AND Desc_pen = 'IDENTIFICADOR: 12500' AND QuemL_pen = 'lanc125'")
+        Assert.NotNull(numSegundo)
+        Assert.Equal(CLng(numSegundo), CLng(api.Executar("SELECT NumPen_pwfp FROM PassoWorkflowPend WHERE NumVtwf_pwfp = 12500 AND NumPasso_pwfp = 2 AND QuemRPen_pwfp = 'wf125b'")))
+        Assert.Equal(0L, CLng(api.Executar("SELECT COUNT(*) FROM Pendencia WHERE QuemR_Pen = 'wf125c'")))
+
         Dim qdoLSegundo = CDate(api.Executar("SELECT QdoLPen_pwfp FROM PassoWorkflowPend WHERE NumVtwf_pwfp = 12500 AND NumPasso_pwfp = 2"))
-        resolver("wf125b", qdoLSegundo.ToString("yyyy-MM-ddTHH:mm:ss.fff"), CInt(api.Executar("SELECT NumPen_pwfp FROM PassoWorkflowPend WHERE NumVtwf_pwfp = 12500 AND NumPasso_pwfp = 2")))
+        resolver("wf125b", qdoLSegundo.ToString("yyyy-MM-ddTHH:mm:ss.fff"), CInt(numSegundo))
         Assert.Equal(1L, CLng(api.Executar("SELECT COUNT(*) FROM Pendencia WHERE QuemR_Pen = 'wf125b' AND Status_pen = 1")))
         Assert.Equal(1L, CLng(api.Executar("SELECT COUNT(*) FROM Pendencia WHERE QuemR_Pen = 'wf125c' AND Status_pen = 0 AND NumDoc_pen = '12500'")))
     End Sub
