@@ -1966,7 +1966,7 @@ Public Class GerPendencia
             ' The return pendency is addressed to the atendimento's responsible user and launched
             ' in the name of its registering user.
             InfoPend.QuemR_Pen = atendimentoInfo.UsrRespon_atd
-            InfoPend.QdoL_pen = Date.Now
+            InfoPend.QdoL_pen = New Date(Now.Year, Now.Month, Now.Day, Now.Hour, Now.Minute, Now.Second)
             InfoPend.Desc_pen = DetalheId.ToString
             InfoPend.QuemL_pen = atendimentoInfo.UsrCad_atd
             ' Adicionando dia util para processar no mesmo dia caso a data prevista do atendimento for no mesmo dia

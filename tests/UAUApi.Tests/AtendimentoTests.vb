@@ -522,4 +522,28 @@ Public Class AtendimentoTests
         Assert.Equal(1L, CLng(api.Executar("SELECT COUNT(*) FROM Pendencia WHERE QuemR_Pen = 'wf125b' AND Status_pen = 1")))
         Assert.Equal(1L, CLng(api.Executar("SELECT COUNT(*) FROM Pendencia WHERE QuemR_Pen = 'wf125c' AND Status_pen = 0 AND NumDoc_pen = '12500'")))
     End Sub
+
+    ''' <summary>The return pendency a ticket gets when its workflow's last pendency is resolved can be moved to another person: the first responsible no longer holds it.</summary>
+    <Fact>
+    Public Sub PendenciaDeRetornoTransferidaSaiDoPrimeiroResponsavel()
+        api.Executar("INSERT INTO Usuarios (Login_usr, Nome_usr, RepresentaGrupo_usr, RepresentaDepartamento_usr) VALUES ('rt127a', 'Resolve 12700', 0, 0), ('rt127b', 'Retorno 12701', 0, 0), ('rt127c', 'Retorno 12702', 0, 0)")
+        api.Executar("INSERT INTO UsrProg (User_up, Prog_up, Atrib_up) VALUES ('rt127a', 'GEPENDEN', 126)")
+        api.Executar("INSERT INTO Pessoas (Cod_pes, Nome_pes) VALUES (12700, 'Cliente 12700')")
+        api.Executar("INSERT INTO CategoriasDeComentario (Codigo_cger, Desc_cger) VALUES ('AT12700', 'Assistencia 12700')")
+        api.Executar("INSERT INTO Pendencia (QuemR_Pen, QdoL_pen, Num_pen, Desc_pen, QuemL_pen, DtPrev_pen, Status_pen, ComEmail_pen, NumDoc_pen, Empresa_pen) " &
+            "VALUES ('rt127a', '2026-09-01 08:00:00', 1, 'Trocar porta 12700', 'lanc127', '2026-09-03', 0, 0, '', 1)")
+        api.Executar("INSERT INTO PassoWorkflowPend (NumVtwf_pwfp, NumPasso_pwfp, UsrResp_pwfp, QuemRPen_pwfp, QdoLPen_pwfp, NumPen_pwfp) VALUES (12700, 1, 'rt127a', 'rt127a', '2026-09-01 08:00:00', 1)")
+        api.Executar("INSERT INTO Atendimento (Num_atd, CodCateg_atd, Descr_atd, Status_atd, CodPes_atd, NumVtwf_atd, RetorAten_atd, UsrRespon_atd, UsrCad_atd, DataCad_atd, DataPrevista_atd) " &
+            "VALUES (12700, 'AT12700', 'Porta solta', 0, 12700, 12700, 0, 'rt127b', 'rt127b', '2026-09-01', '2026-09-10')")
+        api.Postar("Atendimento/GerenciaManutencaoPendencia", "{""pend_info"":{""quemr_pen"":""rt127a"",""qdol_pen"":""2026-09-01T08:00:00"",""num_pen"":1,""desc_pen"":""Trocar porta 12700"",""queml_pen"":""lanc127""," &
+            """qdor_pen"":""2026-09-02T16:00:00"",""dtprev_pen"":""2026-09-03T00:00:00"",""status_pen"":1,""comemail_pen"":0,""numdoc_pen"":"""",""empresa_pen"":1}," &
+            """pendobs_info"":{""num_pdo"":1,""quemrpen_pdo"":""rt127a"",""qdolpen_pdo"":""2026-09-01T08:00:00"",""numpen_pdo"":1,""usrcad_pdo"":""rt127a"",""obs_pdo"":""Porta trocada"",""datacad_pdo"":""2026-09-02T16:00:00"",""tipo_pdo"":0}," &
+            """pendpasso_info"":{""quemrpen_ppwpr"":""rt127a"",""qdolpen_ppwpr"":""2026-09-01T08:00:00"",""numpen_ppwpr"":1}}")
+        Dim qdoL = CDate(api.Executar("SELECT QdoL_pen FROM Pendencia WHERE QuemR_Pen = 'rt127b' AND NumDoc_pen = 'PESSOAS 12700'"))
+        Dim num = CInt(api.Executar("SELECT Num_pen FROM Pendencia WHERE QuemR_Pen = 'rt127b' AND NumDoc_pen = 'PESSOAS 12700'"))
+
+        Assert.Equal("true", api.Postar("Atendimento/AlterarResponsPend", "{""num_pend"":" & num & ",""quem_r"":""rt127b"",""qdo_l"":""" & qdoL.ToString("yyyy-MM-ddTHH:mm:ss.fff") & """,""novo_resp"":""rt127c""}"))
+        Assert.Equal(0L, CLng(api.Executar("SELECT COUNT(*) FROM Pendencia WHERE QuemR_Pen = 'rt127b'")))
+        Assert.Equal(1L, CLng(api.Executar("SELECT COUNT(*) FROM Pendencia WHERE QuemR_Pen = 'rt127c' AND NumDoc_pen = 'PESSOAS 12700'")))
+    End Sub
 End Class
