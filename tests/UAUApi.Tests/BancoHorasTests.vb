@@ -104,8 +104,8 @@ Public Class BancoHorasTests
     End Sub
 
     ''' <summary>
-    ''' An entry of May 2024 of an employee whose union had a bank from January to June 2024 and has another since July is
-    ''' stored under the bank in force in May, the first one.
+    ''' An entry of May 2024 of an employee admitted on 10 May, whose union had a bank from January to June 2024 and has another
+    ''' since July, is stored under the bank in force in May, the first one.
     ''' </summary>
     <Fact>
     Public Sub LancamentoNoBancoDoSindicatoVigenteNoMesEAnteriorAoUltimo()
@@ -113,7 +113,7 @@ Public Class BancoHorasTests
         api.Executar("INSERT INTO Pessoas (Cod_pes, Nome_pes) VALUES (45000, 'BIA DO BANCO')")
         api.Executar("INSERT INTO EmpRH (Empresa_erh, DataUltMes_erh) VALUES (32751, '2024-04-01')")
         api.Executar("INSERT INTO CapacitacaoRH (Num_CapRH, CodPes_CapRH, Empresa_CapRH, Obra_CapRH, MatFunc_CapRH, CodPesSind_CapRh, CodSitF_CapRH, DtAdimissao_CapRH) " &
-                     "VALUES (45001, 45000, 32751, 'BH450', '4500', 45002, '0', '2024-01-02')")
+                     "VALUES (45001, 45000, 32751, 'BH450', '4500', 45002, '0', '2024-05-10')")
         api.Executar("INSERT INTO BancoHoraSindicato (CodBch_bhs, CodSind_bhs, CodEmp_bhs, DataInicio_bhs, DataTermino_bhs) VALUES (45003, 45002, 32751, '2024-01-01', '2024-06-30'), (45004, 45002, 32751, '2024-07-01', NULL)")
 
         api.Postar("BancoHoras/LancarBancoHorasFuncionario", "{""ListaBancoHoras"":[{""Empresa"":32751,""Obra"":""BH450"",""Tipo"":0,""Matricula"":4500,""MesFolha"":""01/05/2024""," &
@@ -146,23 +146,5 @@ Public Class BancoHorasTests
         lancar(5920, "01:00")
 
         Assert.Equal("59201 59211", CStr(api.Executar("SELECT GROUP_CONCAT(NumCapRh_CapRhBH, ' ') FROM (SELECT NumCapRh_CapRhBH FROM CapRHBancoHoras WHERE NumCapRh_CapRhBH IN (59201, 59211) ORDER BY 1)")))
-    End Sub
-
-    ''' <summary>An employee admitted in the middle of the payroll month may enter hours in that month: an entry for May of one admitted on 10 May is stored.</summary>
-    <Fact>
-    Public Sub LancamentoNoMesDaAdmissaoGravado()
-        api.Permitir("FLMOVBANCOHORA")
-        api.Executar("INSERT INTO Pessoas (Cod_pes, Nome_pes) VALUES (10210, 'CAIO DO BANCO')")
-        api.Executar("INSERT INTO EmpRH (Empresa_erh, DataUltMes_erh) VALUES (10210, '2024-04-01')")
-        api.Executar("INSERT INTO CapacitacaoRH (Num_CapRH, CodPes_CapRH, Empresa_CapRH, Obra_CapRH, MatFunc_CapRH, CodPesSind_CapRh, CodSitF_CapRH, DtAdimissao_CapRH) " &
-                     "VALUES (10211, 10210, 10210, 'B1021', '10210', 10212, '0', '2024-05-10')")
-        api.Executar("INSERT INTO BancoHoraSindicato (CodBch_bhs, CodSind_bhs, CodEmp_bhs, DataInicio_bhs) VALUES (10213, 10212, 10210, '2024-01-01')")
-
-        Dim resposta = api.Cliente.PostAsync("api/v1/BancoHoras/LancarBancoHorasFuncionario", New StringContent(
-            "{""ListaBancoHoras"":[{""Empresa"":10210,""Obra"":""B1021"",""Tipo"":0,""Matricula"":10210,""MesFolha"":""01/05/2024""," &
-            """HorasMinutosLanc"":""02:30"",""DataLancamento"":""2024-05-20T08:00:00""}]}", Text.Encoding.UTF8, "application/json")).Result
-
-        Assert.Equal(HttpStatusCode.OK, resposta.StatusCode)
-        Assert.Equal(2.5, CDbl(api.Executar("SELECT Quantidade_CapRhBH FROM CapRHBancoHoras WHERE NumCapRh_CapRhBH = 10211")))
     End Sub
 End Class

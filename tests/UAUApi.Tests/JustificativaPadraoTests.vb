@@ -18,25 +18,17 @@ Public Class JustificativaPadraoTests
         Assert.Equal({"Sobra 8060 A / 4 - Aplicação de material"}, meus)
     End Sub
 
-    ''' <summary>The standard justifications by status: the inactive ones for status 1, every one for status 2, each with its type's name.</summary>
+    ''' <summary>The standard justifications by status: the inactive ones for status 1, every one for status 2, each with its type's name (type 5 too).</summary>
     <Fact>
     Public Sub JustificativasPorStatus()
-        api.Executar("INSERT INTO JustificativasPadrao (Descricao_jp, AtivoInativo_jp, Tipo_jp) VALUES ('Motivo 12020 A', 0, 1), ('Motivo 12020 B', 1, 3)")
+        api.Executar("INSERT INTO JustificativasPadrao (Descricao_jp, AtivoInativo_jp, Tipo_jp) VALUES ('Motivo 12020 A', 0, 1), ('Motivo 12020 B', 1, 3), ('Motivo 12020 C', 0, 5)")
 
         Dim porStatus = Function(status As Integer) JArray.Parse(api.Postar("JustificativaPadrao/RetornarJustificativasPadraoPorStatus", $"{{""status"":{status}}}")).
             Where(Function(j) CStr(j("Descricao_jp")).Contains("12020")).Select(Function(j) CStr(j("Descricao_jp")) & " / " & CStr(j("DescTipoJustificativa"))).OrderBy(Function(j) j)
 
         Assert.Equal({"Motivo 12020 B / 3 - Aprovação de controle físico/financeiro"}, porStatus(1))
-        Assert.Equal({"Motivo 12020 A / 1 - Reativação de itens do pedido", "Motivo 12020 B / 3 - Aprovação de controle físico/financeiro"}, porStatus(2))
-    End Sub
-
-    ''' <summary>The standard justifications by status name a direct-billing payment one (type 5) by its type, as those of one type do.</summary>
-    <Fact>
-    Public Sub JustificativasPorStatusNomeiamOTipoPagamentoFatDireto()
-        api.Executar("INSERT INTO JustificativasPadrao (Descricao_jp, AtivoInativo_jp, Tipo_jp) VALUES ('Vencimento 14050', 0, 5)")
-
-        Assert.Equal({"Vencimento 14050 / 5 - Pagamento fat. direto"}, JArray.Parse(api.Postar("JustificativaPadrao/RetornarJustificativasPadraoPorStatus", "{""status"":0}")).
-            Where(Function(j) CStr(j("Descricao_jp")).Contains("14050")).Select(Function(j) CStr(j("Descricao_jp")) & " / " & CStr(j("DescTipoJustificativa"))))
+        Assert.Equal({"Motivo 12020 A / 1 - Reativação de itens do pedido", "Motivo 12020 B / 3 - Aprovação de controle físico/financeiro",
+                     "Motivo 12020 C / 5 - Pagamento fat. direto"}, porStatus(2))
     End Sub
 
     ''' <summary>
