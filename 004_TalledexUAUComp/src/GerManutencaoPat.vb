@@ -338,13 +338,13 @@ Partial Public Class GerManutencaoPat
                 .AddResultColumn("NumPat_ItensMnt")
                 .AddResultColumn(String.Format("MAX ({0})", CaseStatusItens20.ToString()), "StatusItem")
 
-                ' All joins are INNER, so items without the whole quotation and simulation
-                ' chain produce no row.
-                ItensManutJoins.Join(RepItensManut, ItensManutJoins.JoinsBetween.ItensManut_Join_ItensCot_temp, JoinParameter.enumJoinType.INNER)
-                ItensManutJoins.Join(RepItensManut, ItensManutJoins.JoinsBetween.ItensCot_temp_Join_Cotacao, JoinParameter.enumJoinType.INNER)
-                ItensManutJoins.Join(RepItensManut, ItensManutJoins.JoinsBetween.Cotacao_Join_Simulacoes, JoinParameter.enumJoinType.INNER)
-                ItensManutJoins.Join(RepItensManut, ItensManutJoins.JoinsBetween.Simulacoes_Join_ItensSimulados, JoinParameter.enumJoinType.INNER)
-                ItensManutJoins.Join(RepItensManut, ItensManutJoins.JoinsBetween.ItensSimulados_Join_ItensSimuladosConf, JoinParameter.enumJoinType.INNER)
+                ' All joins are LEFT, so an item not yet along the whole quotation and
+                ' simulation chain still gets the code of the stage it reached.
+                ItensManutJoins.Join(RepItensManut, ItensManutJoins.JoinsBetween.ItensManut_Join_ItensCot_temp, JoinParameter.enumJoinType.LEFT)
+                ItensManutJoins.Join(RepItensManut, ItensManutJoins.JoinsBetween.ItensCot_temp_Join_Cotacao, JoinParameter.enumJoinType.LEFT)
+                ItensManutJoins.Join(RepItensManut, ItensManutJoins.JoinsBetween.Cotacao_Join_Simulacoes, JoinParameter.enumJoinType.LEFT)
+                ItensManutJoins.Join(RepItensManut, ItensManutJoins.JoinsBetween.Simulacoes_Join_ItensSimulados, JoinParameter.enumJoinType.LEFT)
+                ItensManutJoins.Join(RepItensManut, ItensManutJoins.JoinsBetween.ItensSimulados_Join_ItensSimuladosConf, JoinParameter.enumJoinType.LEFT)
 
                 .AddGroupBy("Num_ItensMnt")
                 .AddGroupBy("NumMnt_ItensMnt")

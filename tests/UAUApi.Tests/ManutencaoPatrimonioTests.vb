@@ -175,6 +175,19 @@ Public Class ManutencaoPatrimonioTests
         Assert.True(validar(2, "J2212").Value(Of Boolean)("Sucesso"))
     End Sub
 
+    ''' <summary>An item of a maintenance already in a purchase order, not yet quoted, can't be deleted, and the answer says so.</summary>
+    <Fact>
+    Public Sub ItemEmPedidoDeCompraNaoPodeSerExcluido()
+        api.Executar("INSERT INTO ItensManut (NumMnt_ItensMnt, NumPat_ItensMnt, Num_ItensMnt, CodIns_ItensMnt, Empresa_ItensMnt, Obra_ItensMnt, Insumo_ItensMnt, NumPedido_ItensMnt, ItemPed_ItensMnt) " &
+                     "VALUES (1, 12710, 1, 'I12710', 12710, 'M1271', 'I12710', 5, 1)")
+        api.Executar("INSERT INTO ItensCot_temp (Empresa_temp, Obra_temp, Cotacao_temp, Insumo_temp, NumPedido_temp, ItemPed_Temp) VALUES (12710, 'M1271', 0, 'I12710', 5, 1)")
+
+        Dim recusa = JObject.Parse(api.Postar("ManutencaoPatrimonio/ValidarExclusaoItemManutencao",
+            "{""item_manutencao"":{""num_itensmnt"":1,""nummnt_itensmnt"":1,""numpat_itensmnt"":12710,""codins_itensmnt"":""I12710""}}"))
+        Assert.False(recusa.Value(Of Boolean)("Sucesso"))
+        Assert.Contains("O item I12710 está vinculado a um pedido de compra.", recusa.Value(Of String)("Mensagem"))
+    End Sub
+
     ''' <summary>The maintenances listed up to a day are those registered on that day or before it, not those of the day after.</summary>
     <Fact>
     Public Sub ManutencoesAteUmDiaSemAsDoDiaSeguinte()
