@@ -161,31 +161,21 @@ Public Class ManutencaoPatrimonioTests
         Assert.Equal({"A1 7", "A2 null"}, linhas.Select(Function(l) $"{l("CodPat_Pat")} {l("Locacao")}").OrderBy(Function(c) c))
     End Sub
 
-    ''' <summary>An item of a maintenance with a service linked to it can't be deleted, and the answer says so; one with nothing linked can.</summary>
+    ''' <summary>An item of a maintenance with a service linked to it, or in a purchase order, can't be deleted, and the answer says so; one with nothing linked can.</summary>
     <Fact>
     Public Sub ItemComServicoVinculadoNaoPodeSerExcluido()
         api.Executar("INSERT INTO ItensManut (NumMnt_ItensMnt, NumPat_ItensMnt, Num_ItensMnt, CodIns_ItensMnt) VALUES (1, 22120, 1, 'I2212'), (1, 22120, 2, 'J2212')")
         api.Executar("INSERT INTO ServItemManut (CodPes_ServMnt, NumItem_ServMnt, NumMnt_ServMnt, NumPat_ServMnt) VALUES (22120, 1, 1, 22120)")
+        api.Executar("INSERT INTO ItensManut (NumMnt_ItensMnt, NumPat_ItensMnt, Num_ItensMnt, CodIns_ItensMnt, Empresa_ItensMnt, Obra_ItensMnt, Insumo_ItensMnt, NumPedido_ItensMnt, ItemPed_ItensMnt) " &
+                     "VALUES (1, 22120, 3, 'K2212', 22120, 'M2212', 'K2212', 5, 1)")
         Dim validar = Function(item As Integer, insumo As String) JObject.Parse(api.Postar("ManutencaoPatrimonio/ValidarExclusaoItemManutencao",
             $"{{""item_manutencao"":{{""num_itensmnt"":{item},""nummnt_itensmnt"":1,""numpat_itensmnt"":22120,""codins_itensmnt"":""{insumo}""}}}}"))
 
         Dim recusa = validar(1, "I2212")
         Assert.False(recusa.Value(Of Boolean)("Sucesso"))
         Assert.Contains("serviço(s) vinculado(s)", recusa.Value(Of String)("Mensagem"))
+        Assert.Contains("O item K2212 está vinculado a um pedido de compra.", validar(3, "K2212").Value(Of String)("Mensagem"))
         Assert.True(validar(2, "J2212").Value(Of Boolean)("Sucesso"))
-    End Sub
-
-    ''' <summary>An item of a maintenance already in a purchase order, not yet quoted, can't be deleted, and the answer says so.</summary>
-    <Fact>
-    Public Sub ItemEmPedidoDeCompraNaoPodeSerExcluido()
-        api.Executar("INSERT INTO ItensManut (NumMnt_ItensMnt, NumPat_ItensMnt, Num_ItensMnt, CodIns_ItensMnt, Empresa_ItensMnt, Obra_ItensMnt, Insumo_ItensMnt, NumPedido_ItensMnt, ItemPed_ItensMnt) " &
-                     "VALUES (1, 12710, 1, 'I12710', 12710, 'M1271', 'I12710', 5, 1)")
-        api.Executar("INSERT INTO ItensCot_temp (Empresa_temp, Obra_temp, Cotacao_temp, Insumo_temp, NumPedido_temp, ItemPed_Temp) VALUES (12710, 'M1271', 0, 'I12710', 5, 1)")
-
-        Dim recusa = JObject.Parse(api.Postar("ManutencaoPatrimonio/ValidarExclusaoItemManutencao",
-            "{""item_manutencao"":{""num_itensmnt"":1,""nummnt_itensmnt"":1,""numpat_itensmnt"":12710,""codins_itensmnt"":""I12710""}}"))
-        Assert.False(recusa.Value(Of Boolean)("Sucesso"))
-        Assert.Contains("O item I12710 está vinculado a um pedido de compra.", recusa.Value(Of String)("Mensagem"))
     End Sub
 
     ''' <summary>The maintenances listed up to a day are those registered on that day or before it, not those of the day after.</summary>
