@@ -477,7 +477,7 @@ Partial Public Class GerPropostaVenda
 
 
                 ' When the recorded commissions exceed the expected value, the excess comes off
-                ' the last commission row. For example, with an expected 10000, rows 6000 and
+                ' the last TipoLanc_pcs 1 row. For example, with an expected 10000, rows 6000 and
                 ' 5000, and a last TipoLanc_pcs 1 row of 5000, that row becomes 5000 - (11000 -
                 ' 10000) = 4000. If the proposal has no row with TipoLanc_pcs = 1, Last throws
                 ' and the whole run rolls back.
@@ -487,7 +487,7 @@ Partial Public Class GerPropostaVenda
                     propostaValorTotal = lstPropostaComissao.FindAll(Function(comt) comt.NumProp_pcs = propostaVenda.NumProp_pven AndAlso comt.TipoLanc_pcs = 1).Last.ValComissao_pcs
                     'Subtrair  diferença entre propostaItens.ValorTot_pit e a soma comissão
                     'Atribuir a comissão valor da soma comissão - (propostaItens.ValorTot_pit - propostaItensValTotalCalculo)
-                    lstPropostaComissaoLinq.Last.ValComissao_pcs = propostaValorTotal - (propostaComissaoValComissao - propostaItensValTotalCalculo)
+                    lstPropostaComissaoLinq.FindAll(Function(comt) comt.TipoLanc_pcs = 1).Last.ValComissao_pcs = propostaValorTotal - (propostaComissaoValComissao - propostaItensValTotalCalculo)
                 End If
 
                 'Buscar comissões de todas propostas que possuem comissão com o valor 0
