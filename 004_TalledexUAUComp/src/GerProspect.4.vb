@@ -124,6 +124,7 @@ Partial Public Class GerProspect
 
             ' Passing -1 and False builds a new person from the prospect's data alone.
             oPesInfo = MontaObjetoProspectPessoa(intNumProsp, -1, usuarioLogado, False, "")
+            oProspEndCobranca = ConsultarEnderecoProspectPorChave(intNumProsp, 1).GetInfoData
 
             If Not ValidarMigracaoProspect(oPesInfo, oProspEndCobranca, mensagemRetorno) Then
                 If iniciarTransacao Then

@@ -1164,4 +1164,22 @@ Public Class ProspectTests
         Dim prospects = CType(JArray.Parse(api.Postar("Prospect/ConsultarProspect", "{""enum_opcao"":0,""codigo_prospect"":""29615"",""enum_visao"":2,""permissao"":false}"))(0), JObject)("Prospect").Skip(1)
         Assert.Equal({29610}, prospects.Select(Function(p) CInt(p("Num_ppt"))))
     End Sub
+
+    ''' <summary>With addresses limited (WLimitaEndereco Sim), a prospect whose billing street, complement and number pass 40 characters is not migrated to a person, and the answer names the billing address.</summary>
+    <Fact>
+    Public Sub MigracaoRecusadaComEnderecoDeCobrancaAcimaDoLimite()
+        api.Executar("INSERT INTO Pessoas (Cod_pes, Nome_pes, Tipo_pes) VALUES (15300, 'Rui 15300', 0)")
+        api.Executar("INSERT INTO Prospect (Num_ppt, Nome_ppt, Tipo_ppt, CPF_ppt, DataCad_ppt, UsrCad_ppt) VALUES (15300, 'Lia 15300', 0, '52998224725', '2024-05-02', 'ANA')")
+        api.Executar("INSERT INTO ProspectEndereco (NumPpt_pend, Tipo_pend, Endereco_pend, NumEnd_pend, Bairro_pend, Cidade_pend, UF_pend) VALUES " &
+                     "(15300, 1, 'Avenida das Palmeiras Imperiais 15300', '1000', 'Centro', 'Goiania', 'GO')")
+        api.Executar("INSERT INTO ConfigGerais (Item_cfg, Configuracao_cfg, Valor_cfg) VALUES ('ConfGeral', 'WLimitaEndereco', 'Sim')")
+        Try
+            Dim resposta = JObject.Parse(api.Postar("Prospect/MigrarProspectPessoa", "{""numeroProspect"":15300}"))
+            Assert.Equal("-1 O campo 'Endereço + Complemento + Número' do Endereço de cobrança está com o tamanho acima do permitido: 40 | atual: 41." & vbCr,
+                         $"{resposta("numeroPessoa")} {resposta("mensagemRetorno")}")
+            Assert.Equal("", CStr(api.Executar("SELECT ISNULL(CAST(CodPes_ppt AS VARCHAR), '') FROM Prospect WHERE Num_ppt = 15300")))
+        Finally
+            api.Executar("DELETE FROM ConfigGerais WHERE Item_cfg = 'ConfGeral' AND Configuracao_cfg = 'WLimitaEndereco'")
+        End Try
+    End Sub
 End Class
