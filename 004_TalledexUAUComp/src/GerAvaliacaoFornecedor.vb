@@ -685,7 +685,7 @@ Public Class GerAvaliacaoFornecedor
 
                 '5 – QUESTIONARIO
                 sql.Append(String.Format("INSERT INTO Questionario (NumForm_Quest, DataCad_Quest, UsrCad_Quest, Identificador_Quest, DataAplica_Quest)
-                              SELECT NumForm_Quest, DataCad_Quest, UsrCad_Quest, REPLACE(Identificador_Quest, {0}, {1}), DataAplica_Quest
+                              SELECT NumForm_Quest, DataCad_Quest, UsrCad_Quest, REPLACE(Identificador_Quest, 'QUALIFOR {0}-', 'QUALIFOR {1}-'), DataAplica_Quest
                               FROM   Questionario
                               WHERE  Identificador_Quest LIKE 'QUALIFOR {2}-{3}-{4}' ",
                                          repQuestionario.GetColumn("Emp_pes"), empresa, repQuestionario.GetColumn("Emp_pes"), repQuestionario.GetColumn("CodPessoas_pes"), repQuestionario.GetColumn("Num_Quali")))
@@ -695,7 +695,7 @@ Public Class GerAvaliacaoFornecedor
 
                 '6 - RESPOSTASQUEST.
                 sql.Append(String.Format("INSERT INTO RespostasQuest (NumPergForm_Resp, NumForm_Resp, Observ_Resp, IdentQuest_Resp, NumValResp_Resp, UsrCad_Resp, DataCad_Resp, Num_Resp, Peso_Resp)
-                              SELECT NumPergForm_Resp, NumForm_Resp, Observ_Resp, REPLACE(IdentQuest_Resp, {0}, {1}), NumValResp_Resp, UsrCad_Resp, DataCad_Resp, Num_Resp, Peso_Resp
+                              SELECT NumPergForm_Resp, NumForm_Resp, Observ_Resp, REPLACE(IdentQuest_Resp, 'QUALIFOR {0}-', 'QUALIFOR {1}-'), NumValResp_Resp, UsrCad_Resp, DataCad_Resp, Num_Resp, Peso_Resp
                               FROM   RespostasQuest
                               WHERE  IdentQuest_Resp LIKE 'QUALIFOR {2}-{3}-{4}' ",
                                          repQuestionario.GetColumn("Emp_pes"), empresa, repQuestionario.GetColumn("Emp_pes"), repQuestionario.GetColumn("CodPessoas_pes"), repQuestionario.GetColumn("Num_Quali")))
