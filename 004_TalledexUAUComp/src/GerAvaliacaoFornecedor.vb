@@ -615,7 +615,7 @@ Public Class GerAvaliacaoFornecedor
                                WHERE CodPessoas_pes = {0}
                                AND Fornecedor_pes = 1 
                                GROUP BY Emp_pes, CodPessoas_pes) AS TabAux
-                          LEFT JOIN QualificaFornecedor AS QualiFor ON QualiFor.Emp_Quali = TabAux.Emp_pes 
+                          LEFT JOIN QualificaFornecedor AS QualiFor ON QualiFor.Emp_Quali = TabAux.Emp_pes AND QualiFor.CodPes_Quali = TabAux.CodPessoas_pes
                           AND QualiFor.Num_Quali = TabAux.NumQuali
                           LEFT JOIN Questionario ON Identificador_Quest = 'QUALIFOR ' + CAST(Emp_pes AS varchar) + '-' + CAST(CodPessoas_pes AS varchar) + '-' + CAST(Num_Quali AS varchar)
                           GROUP BY Emp_pes, CodPessoas_pes, NumQuali, QualiFor.DataQuali_Quali, Questionario.DataCad_Quest 
