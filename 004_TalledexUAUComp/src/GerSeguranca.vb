@@ -346,7 +346,7 @@ Public Class GerSeguranca
 
       oRegrasSenhaUAU = ConsultarPrimeiraRegrasSenhaUau()
 
-      If bytTamanhoVetor >= oRegrasSenhaUAU.QtdeHistorico_RgrShUau Then
+      If Not status AndAlso bytTamanhoVetor >= oRegrasSenhaUAU.QtdeHistorico_RgrShUau Then
 
         bytIndiceRemocao = bytTamanhoVetor - oRegrasSenhaUAU.QtdeHistorico_RgrShUau
         strNovasUltimasSenhas = String.Empty
