@@ -439,7 +439,7 @@ Public Class GerLogUsoSistema
             logUsoSisInfo.Telarecurso_lus = tela
             logUsoSisInfo.Detalhe_lus = detalhe
             logUsoSisInfo.Qtdeuso_lus = 1
-            logUsoSisInfo.BancoTipoProducao_lus = IIf(gerRegistro.VerificarTipoBancoTeste() = False, 0, 1)
+            logUsoSisInfo.BancoTipoProducao_lus = IIf(gerRegistro.VerificarTipoBancoTeste() = False, 1, 0)
 
             SyncLock logUsoSisInfo
                 logUsoSis.Insert(logUsoSisInfo)
