@@ -136,14 +136,16 @@ Public Class AvaliacaoFornecedorTests
 
     ''' <summary>
     ''' With qualifications shared between companies (wvincdupquestqualiforn 'Sim'), evaluating a supplier in a company where it is
-    ''' no supplier yet copies its qualification questionnaire and answers from the other company under the new company's key,
-    ''' changing only the company part: QUALIFOR 24601-24601-1 becomes QUALIFOR 24602-24601-1, the supplier and number kept.
+    ''' no supplier yet copies its latest qualification: that of 2024 in company 24601, not its older one of 2023 in company 24603,
+    ''' though another supplier's qualification of the same number in 24603 is of 2025. Its questionnaire and answers are copied under
+    ''' the new company's key, changing only the company part: QUALIFOR 24601-24601-1 becomes QUALIFOR 24602-24601-1.
     ''' </summary>
     <Fact>
-    Public Sub QuestionarioDaQualificacaoCopiadoSoTrocaAEmpresa()
+    Public Sub QualificacaoCopiadaEAUltimaDoFornecedorSoTrocandoAEmpresa()
         api.Permitir("SQAVALIACFORNEC")
-        api.Executar("INSERT INTO PesSGQ (CodPessoas_pes, QualiFor_pes, Audi_pes, Emp_pes, Fornecedor_pes) VALUES (24601, 1, 1, 24601, 1)")
-        api.Executar("INSERT INTO QualificaFornecedor (Num_Quali, CodPes_Quali, Emp_Quali, Status_Quali, DataQuali_Quali) VALUES (1, 24601, 24601, 1, '2024-01-02')")
+        api.Executar("INSERT INTO PesSGQ (CodPessoas_pes, QualiFor_pes, Audi_pes, Emp_pes, Fornecedor_pes) VALUES (24601, 1, 1, 24603, 1), (24601, 1, 1, 24601, 1)")
+        api.Executar("INSERT INTO QualificaFornecedor (Num_Quali, CodPes_Quali, Emp_Quali, Status_Quali, DataQuali_Quali) VALUES " &
+                     "(1, 24601, 24603, 1, '2023-01-02'), (1, 24601, 24601, 1, '2024-01-02'), (1, 24604, 24603, 1, '2025-01-02')")
         api.Executar("INSERT INTO Questionario (NumForm_Quest, DataCad_Quest, Identificador_Quest) VALUES (1, '2024-01-02', 'QUALIFOR 24601-24601-1')")
         api.Executar("INSERT INTO RespostasQuest (NumPergForm_Resp, NumForm_Resp, IdentQuest_Resp, NumValResp_Resp, Num_Resp) VALUES (1, 1, 'QUALIFOR 24601-24601-1', 1, 24601)")
         api.Executar("INSERT INTO ConfigGerais (Item_cfg, Configuracao_cfg, Valor_cfg) VALUES ('ConfGeral', 'wvincdupquestqualiforn', 'Sim')")
@@ -159,34 +161,8 @@ Public Class AvaliacaoFornecedorTests
             api.Executar("DELETE FROM ConfigGerais WHERE Item_cfg = 'ConfGeral' AND Configuracao_cfg = 'wvincdupquestqualiforn'")
         End Try
 
+        Assert.Equal("2024-01-02", api.Executar("SELECT CONVERT(VARCHAR(10), DataQuali_Quali, 120) FROM QualificaFornecedor WHERE Emp_Quali = 24602 AND CodPes_Quali = 24601"))
         Assert.Equal("QUALIFOR 24602-24601-1", api.Executar("SELECT MAX(Identificador_Quest) FROM Questionario WHERE Identificador_Quest LIKE 'QUALIFOR 24602-%'"))
         Assert.Equal("QUALIFOR 24602-24601-1", api.Executar("SELECT MAX(IdentQuest_Resp) FROM RespostasQuest WHERE IdentQuest_Resp LIKE 'QUALIFOR 24602-%'"))
-    End Sub
-
-    ''' <summary>
-    ''' With qualifications shared between companies (wvincdupquestqualiforn 'Sim'), the qualification copied to a new company
-    ''' is the supplier's latest one: that of 2024 in company 24614, not its older one of 2023 in company 24613, though another
-    ''' supplier's qualification of the same number in 24613 is of 2025.
-    ''' </summary>
-    <Fact>
-    Public Sub QualificacaoCopiadaEAUltimaDoProprioFornecedor()
-        api.Permitir("SQAVALIACFORNEC")
-        api.Executar("INSERT INTO PesSGQ (CodPessoas_pes, QualiFor_pes, Audi_pes, Emp_pes, Fornecedor_pes) VALUES (24611, 1, 1, 24613, 1), (24611, 1, 1, 24614, 1)")
-        api.Executar("INSERT INTO QualificaFornecedor (Num_Quali, CodPes_Quali, Emp_Quali, Status_Quali, DataQuali_Quali) VALUES " &
-                     "(1, 24611, 24613, 1, '2023-01-02'), (1, 24611, 24614, 1, '2024-01-02'), (1, 24612, 24613, 1, '2025-01-02')")
-        api.Executar("INSERT INTO ConfigGerais (Item_cfg, Configuracao_cfg, Valor_cfg) VALUES ('ConfGeral', 'wvincdupquestqualiforn', 'Sim')")
-        Try
-            Dim colunas = {"Num_AvalFor:System.Int32:0", "CodPes_AvalFor:System.Int32:24611", "Doc_AvalFor:System.String:""NF 24611""", "Obs_AvalFor:System.String:""""",
-                "Resp_AvalFor:System.String:""ANA""", "CodResp_AvalFor:System.Int32:1", "Emp_AvalFor:System.Int32:24615", "CodObr_AvalFor:System.String:""""",
-                "Anexos_AvalFor:System.Int32:0", "Origem_AvalFor:System.String:""COTACAO 1""", "ProcCont_AvalFor:System.Int32:-1", "novoRegistro:System.Boolean:true"}.
-                Select(Function(c) c.Split(":"c))
-            Dim tabela = "[{" & String.Join(",", colunas.Select(Function(c) $"""{c(0)}"":""{c(1)}""")) & "},{" & String.Join(",", colunas.Select(Function(c) $"""{c(0)}"":{c(2)}")) & "}]"
-
-            Assert.Equal("true", api.Postar("AvaliacaoFornecedor/InserirAvaliacaoFornecedor", Newtonsoft.Json.JsonConvert.SerializeObject(New With {.dadosaval_forn_json = tabela})))
-        Finally
-            api.Executar("DELETE FROM ConfigGerais WHERE Item_cfg = 'ConfGeral' AND Configuracao_cfg = 'wvincdupquestqualiforn'")
-        End Try
-
-        Assert.Equal("2024-01-02", api.Executar("SELECT CONVERT(VARCHAR(10), DataQuali_Quali, 120) FROM QualificaFornecedor WHERE Emp_Quali = 24615 AND CodPes_Quali = 24611"))
     End Sub
 End Class
