@@ -59,8 +59,10 @@ Public Class GerCalculoRescisao
                 ' A DataFinal left at its default value fails this test, so no upper bound is
                 ' applied.
                 If Not IsNothing(DataFinal) AndAlso DataFinal > CDate("00:00") Then
-                    .Where.DataRescisao_Res.Operator = WhereParameter.Operand.Less_Equal
-                    .Where.DataRescisao_Res.Value = DataFinal
+                    With .Where.TearOff.DataRescisao_Res
+                        .Operator = WhereParameter.Operand.Less_Equal
+                        .Value = DataFinal
+                    End With
                 End If
 
                 ' Terminations already reversed by a reinstatement are ignored.
