@@ -320,7 +320,7 @@ Public Class GerSeguranca
     End Try
   End Function
 
-  Private Function SenhaExisteEmUltimasSenhasUsr(ByVal strUsuario As String, ByVal strSenha As String) As Boolean
+  Private Function SenhaExisteEmUltimasSenhasUsr(ByVal strUsuario As String, ByVal strSenha As String, ByVal blnSenhaSeraGravada As Boolean) As Boolean
     Dim oGerConfiguracoesUAU As New GerConfiguracoesUAU
     Dim oRegrasSenhaUAU As New Repositorio.RegrasSenhaUAU
     Dim arrultimasSenhasUtilizadas() As String
@@ -346,7 +346,7 @@ Public Class GerSeguranca
 
       oRegrasSenhaUAU = ConsultarPrimeiraRegrasSenhaUau()
 
-      If Not status AndAlso bytTamanhoVetor >= oRegrasSenhaUAU.QtdeHistorico_RgrShUau Then
+      If Not status AndAlso blnSenhaSeraGravada AndAlso bytTamanhoVetor >= oRegrasSenhaUAU.QtdeHistorico_RgrShUau Then
 
         bytIndiceRemocao = bytTamanhoVetor - oRegrasSenhaUAU.QtdeHistorico_RgrShUau
         strNovasUltimasSenhas = String.Empty
@@ -383,7 +383,7 @@ Public Class GerSeguranca
         If Not LetrasNumerosSenhaUsrValido(strSenha) Then msg.Append("A senha deverá conter letras e números." + System.Environment.NewLine)
       End If
       If ValidaInutilizacaoSenhaUsr() Then
-        If SenhaExisteEmUltimasSenhasUsr(strUsuario, strSenhaCriptografada) Then msg.Append("Informe uma senha diferente, esta senha foi utilizada uma vez por este usuário." + System.Environment.NewLine)
+        If SenhaExisteEmUltimasSenhasUsr(strUsuario, strSenhaCriptografada, msg.Length = 0) Then msg.Append("Informe uma senha diferente, esta senha foi utilizada uma vez por este usuário." + System.Environment.NewLine)
       End If
 
       If Not String.IsNullOrEmpty(msg.ToString) Then Throw New ExceptionValidacaoUAU(msg.ToString)

@@ -219,4 +219,19 @@ Public Class SegurancaTests
             api.Executar("DELETE FROM RegrasSenhaUAU WHERE Num_RgrShUau = 200")
         End Try
     End Sub
+
+    ''' <summary>A password refused for another rule (too short) leaves the history as it was: the password in use is still refused after it.</summary>
+    <Fact>
+    Public Sub SenhaRecusadaPorOutraRegraNaoTiraSenhaDoHistorico()
+        api.Executar("INSERT INTO Usuarios (Login_usr, Nome_usr, Status_usr) VALUES ('U17510', 'Usuario 17510', 0)")
+        Dim alterar = Function(senha As String) api.Cliente.PostAsync("api/v1/Seguranca/AlterarSenha", New StringContent("{""usuario"":""U17510"",""senha"":""" & senha & """}", Encoding.UTF8, "application/json")).Result.Content.ReadAsStringAsync().Result
+        api.Executar("INSERT INTO RegrasSenhaUAU (Num_RgrShUau, TamanhoMinimo_RgrShUau, SenhaForte_RgrShUau, QtdeHistorico_RgrShUau, DiasExpiracao_RgrShUau, InativarUsuario_RgrShUau, MetodoLogin_RgrShUau) VALUES (17510, 3, 0, 1, 0, 0, 0)")
+        Try
+            api.Postar("Seguranca/AlterarSenha", "{""usuario"":""U17510"",""senha"":""Casa1751""}")
+            Assert.Contains("caractere", alterar("ab"))
+            Assert.Contains("esta senha foi utilizada uma vez", alterar("Casa1751"))
+        Finally
+            api.Executar("DELETE FROM RegrasSenhaUAU WHERE Num_RgrShUau = 17510")
+        End Try
+    End Sub
 End Class
