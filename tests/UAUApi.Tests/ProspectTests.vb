@@ -34,6 +34,28 @@ Public Class ProspectTests
         Assert.Equal("1 300 -", api.Executar($"SELECT CAST(Acao_PLog AS VARCHAR) + ' ' + CAST(CodClgpd_Plog AS VARCHAR) + ' ' + ISNULL(CAST(CodPes_PLog AS VARCHAR), '-') FROM PesLogAudit WHERE CodProspect_PLog = {numero}"))
     End Sub
 
+    ''' <summary>
+    ''' With e-mails set not to be repeated, a batch whose two prospects have e-mails of which one only begins with the
+    ''' other (ana@exemplo.com and ana@exemplo.com.br) is not refused as giving one e-mail to both: both are imported.
+    ''' </summary>
+    <Fact>
+    Public Sub ImportacaoComEmailQueSoComecaComODeOutroProspectNaoERecusada()
+        api.Executar("INSERT INTO CanalComunicacao (Num_Ccm, Descr_Ccm, AtInat_Ccm) VALUES (20301, 'Site 20301', 0)")
+        Dim prospect = Function(numero As Integer, email As String) $"<ProspectImp><Prospect><Num_ppt>{numero}</Num_ppt><Nome_ppt>Ana {20300 + numero}</Nome_ppt>" &
+            $"<Tipo_ppt>0</Tipo_ppt><Email_ppt>{email}</Email_ppt><NumCcm_ppt>20301</NumCcm_ppt></Prospect><PessoasFisica><TipoEndEmp_ppf>0</TipoEndEmp_ppf>" &
+            "</PessoasFisica><Telefones><ProspectTelImpInfo><Fone_ptl>32220301</Fone_ptl><DDD_ptl>62</DDD_ptl><Tipo_ptl>0</Tipo_ptl>" &
+            "<Principal_ptl>1</Principal_ptl></ProspectTelImpInfo></Telefones></ProspectImp>"
+        Dim xml = "<LoteProspect xmlns=""http://www.erp.example"">" & prospect(1, "ana20301@exemplo.com") & prospect(2, "ana20301@exemplo.com.br") & "</LoteProspect>"
+        api.Executar("INSERT INTO ConfigGerais (Item_cfg, Configuracao_cfg, Valor_cfg) VALUES ('ConfGeral', 'WPermiteEmailDuplicado', 'NAO')")
+        Try
+            Dim texto = api.Postar("Prospect/ImportarProspect", JsonConvert.SerializeObject(New With {xml}))
+            Assert.Contains("<Sucesso>true</Sucesso>", texto)
+            Assert.Equal(2, CInt(api.Executar("SELECT COUNT(*) FROM Prospect WHERE Nome_ppt IN ('Ana 20301', 'Ana 20302')")))
+        Finally
+            api.Executar("DELETE FROM ConfigGerais WHERE Item_cfg = 'ConfGeral' AND Configuracao_cfg = 'WPermiteEmailDuplicado'")
+        End Try
+    End Sub
+
     ''' <summary>A prospect's principal address comes back with its own-home flag, a tinyint its query reads through ISNULL.</summary>
     <Fact>
     Public Sub ProspectConsultadoTrazEnderecoPrincipal()

@@ -1088,7 +1088,7 @@ Namespace Prospects.ImportacaoProspect
                             If emails(i).Trim <> "" Then
                                 ' Para cada prospect existente na Lista de email do lote atual, testar se atende
                                 '   ao email do prospect.
-                                If ListaProspect.ProspectImp.Where(Function(pes) UCase(";" + pes.Prospect.Email_ppt).Contains(UCase(";" + emails(i)))).Count > 1 Then
+                                If ListaProspect.ProspectImp.Where(Function(pes) UCase(";" + pes.Prospect.Email_ppt + ";").Contains(UCase(";" + emails(i) + ";"))).Count > 1 Then
                                     msgErro += vbNewLine & "O e-mail [" & emails(i) & "] foi informado no arquivo para mais de um prospect. "
                                     resultadoExec.Sucesso = False
                                 End If
