@@ -56,6 +56,28 @@ Public Class ProspectTests
         End Try
     End Sub
 
+    ''' <summary>
+    ''' With CPF/CNPJ repeats refused, a batch prospect whose CPF a stored prospect holds is refused, also when the batch
+    ''' numbers it (a number of the file only) as that stored prospect is numbered.
+    ''' </summary>
+    <Fact>
+    Public Sub ImportacaoComCpfDeProspectGravadoERecusadaQualquerQueSejaONumeroNoArquivo()
+        api.Executar("INSERT INTO CanalComunicacao (Num_Ccm, Descr_Ccm, AtInat_Ccm) VALUES (20311, 'Site 20311', 0)")
+        api.Executar("INSERT INTO Prospect (Num_ppt, Nome_ppt, Tipo_ppt, CPF_ppt, DataCad_ppt, UsrCad_ppt, NumCcm_ppt) VALUES (20310, 'Rui 20310', 0, '20310203155', '2024-05-02', 'ANA', 20311)")
+        Dim xml = "<LoteProspect xmlns=""http://www.erp.example""><ProspectImp><Prospect><Num_ppt>20310</Num_ppt><Nome_ppt>Rui 20311</Nome_ppt>" &
+            "<Tipo_ppt>0</Tipo_ppt><CPF_ppt>20310203155</CPF_ppt><NumCcm_ppt>20311</NumCcm_ppt></Prospect><PessoasFisica><TipoEndEmp_ppf>0</TipoEndEmp_ppf>" &
+            "</PessoasFisica><Telefones><ProspectTelImpInfo><Fone_ptl>32220311</Fone_ptl><DDD_ptl>62</DDD_ptl><Tipo_ptl>0</Tipo_ptl>" &
+            "<Principal_ptl>1</Principal_ptl></ProspectTelImpInfo></Telefones></ProspectImp></LoteProspect>"
+        api.Executar("INSERT INTO ConfigGerais (Item_cfg, Configuracao_cfg, Valor_cfg) VALUES ('ConfGeral', 'WNaoDuplicarCpfCnpj', 'Sim')")
+        Try
+            Assert.Contains("O CPF/CNPJ: 20310203155 referente ao prospect [ 20310 - Rui 20311 ] já está cadastrado no sistema.",
+                            api.Postar("Prospect/ImportarProspect", JsonConvert.SerializeObject(New With {xml})))
+            Assert.Equal(1, CInt(api.Executar("SELECT COUNT(*) FROM Prospect WHERE CPF_ppt = '20310203155'")))
+        Finally
+            api.Executar("DELETE FROM ConfigGerais WHERE Item_cfg = 'ConfGeral' AND Configuracao_cfg = 'WNaoDuplicarCpfCnpj'")
+        End Try
+    End Sub
+
     ''' <summary>A prospect's principal address comes back with its own-home flag, a tinyint its query reads through ISNULL.</summary>
     <Fact>
     Public Sub ProspectConsultadoTrazEnderecoPrincipal()

@@ -397,7 +397,7 @@ Namespace Prospects.ImportacaoProspect
                             'Faz a validação do cpf (Busca outros prospects com o mesmo cpf - retornando o codigo do prospect)
                             ' e exibe erro no XML
                             Dim resVerCpfProsp As GerProspect.EnumCPFCNPJProspect
-                            resVerCpfProsp = GerProspect.ValidarCPFCNPJProspect(.Num_ppt, .CPF_ppt, -1)
+                            resVerCpfProsp = GerProspect.ValidarCPFCNPJProspect(0, .CPF_ppt, -1)
 
                             ' A CPF/CNPJ already held by another prospect, or by a registered
                             ' person, blocks the import. Any other result adds no error.
