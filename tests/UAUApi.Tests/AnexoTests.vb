@@ -227,6 +227,23 @@ Public Class AnexoTests
         Assert.Equal("/rosto18000.png U18000", api.Executar("SELECT Caminho_arq + ' ' + UsrCad_arq FROM ArquivoVinculado WHERE Identificador_arq = 'PESSOAS 18000'"))
     End Sub
 
+    ''' <summary>A base64 image whose key has a folder pattern of its linked field is written and linked in that field's folder.</summary>
+    <Fact>
+    Public Sub ImagemBase64GravadaNaPastaDaConfiguracaoDaChave()
+        Dim pasta = api.PastaDeAnexos()
+        api.Executar("INSERT INTO AnexoChaveVinculo (Constante_acv, Tabela_acv, CampoAnexo_acv, CampoEmpresa_acv, Chave_acv) VALUES ('FOTOS17101', 'Pessoas', 'Anexos_pes', '', '[Cod_pes]')")
+        api.Executar("INSERT INTO ArquivoCategoriaGrupos (Nome_acg) VALUES ('Grupo 17101')")
+        api.Executar("INSERT INTO ArquivoVinculadoConfig (ChavePasta_avc, NumAcg_avc, Identificador_avc, OpcaoPasta_avc, OpcaoArquivo_avc) " &
+            "SELECT '[[0]]{[1]}{{Cod_pes}}', Num_acg, 'FOTOS17101', 0, 0 FROM ArquivoCategoriaGrupos WHERE Nome_acg = 'Grupo 17101'")
+        api.Executar("INSERT INTO Pessoas (Cod_pes, Nome_pes) VALUES (17101, 'Lia')")
+
+        Assert.Equal("true", api.Postar("Anexo/AnexarBase64Imagem", "{""arquivo"":""" & Convert.ToBase64String(Encoding.UTF8.GetBytes("imagem")) &
+            """,""nome"":""rosto17101"",""identificador"":""FOTOS17101 17101"",""usuario"":""U17101"",""extensaoImagem"":""png"",""origem"":1}"))
+
+        Assert.Equal("imagem", File.ReadAllText(Path.Combine(pasta, "17101", "rosto17101.png")))
+        Assert.Equal("/17101/rosto17101.png", api.Executar("SELECT Caminho_arq FROM ArquivoVinculado WHERE Identificador_arq = 'FOTOS17101 17101'"))
+    End Sub
+
     ''' <summary>The SQL commands sent, each ended by a semicolon, are run one after the other.</summary>
     <Fact>
     Public Sub ComandosSqlExecutadosEmOrdem()

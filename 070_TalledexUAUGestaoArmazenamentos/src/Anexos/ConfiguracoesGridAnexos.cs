@@ -180,6 +180,7 @@ namespace Talledex.UAU.GestaoArmazenamentos.Anexos
                 }
             }
 
+            chaves = chavesTag.ToArray();
             if (personalizado != null)
             {
                 limparCampoPasta = personalizado.RemoverEspacoPasta_avd;
