@@ -205,7 +205,10 @@ Public Class SegurancaTests
         Assert.Equal(0, CInt(api.Executar("SELECT COUNT(*) FROM ConfigUsuarios WHERE Usuario_cfg = 'U31860'")))
     End Sub
 
-    ''' <summary>Under a history of one password, the password in use sent again is refused however many times it is sent.</summary>
+    ''' <summary>
+    ''' Under a history of one password, the password in use sent again is refused however many times it is sent, and also
+    ''' after a password refused for another rule (too short).
+    ''' </summary>
     <Fact>
     Public Sub SenhaUsadaAntesSegueRecusadaAoSerEnviadaDeNovo()
         api.Executar("INSERT INTO Usuarios (Login_usr, Nome_usr, Status_usr) VALUES ('U20261', 'Usuario 20261', 0)")
@@ -214,24 +217,10 @@ Public Class SegurancaTests
         Try
             api.Postar("Seguranca/AlterarSenha", "{""usuario"":""U20261"",""senha"":""Casa2026""}")
             Assert.Contains("esta senha foi utilizada uma vez", alterar("Casa2026"))
+            Assert.Contains("caractere", alterar("ab"))
             Assert.Contains("esta senha foi utilizada uma vez", alterar("Casa2026"))
         Finally
             api.Executar("DELETE FROM RegrasSenhaUAU WHERE Num_RgrShUau = 200")
-        End Try
-    End Sub
-
-    ''' <summary>A password refused for another rule (too short) leaves the history as it was: the password in use is still refused after it.</summary>
-    <Fact>
-    Public Sub SenhaRecusadaPorOutraRegraNaoTiraSenhaDoHistorico()
-        api.Executar("INSERT INTO Usuarios (Login_usr, Nome_usr, Status_usr) VALUES ('U17510', 'Usuario 17510', 0)")
-        Dim alterar = Function(senha As String) api.Cliente.PostAsync("api/v1/Seguranca/AlterarSenha", New StringContent("{""usuario"":""U17510"",""senha"":""" & senha & """}", Encoding.UTF8, "application/json")).Result.Content.ReadAsStringAsync().Result
-        api.Executar("INSERT INTO RegrasSenhaUAU (Num_RgrShUau, TamanhoMinimo_RgrShUau, SenhaForte_RgrShUau, QtdeHistorico_RgrShUau, DiasExpiracao_RgrShUau, InativarUsuario_RgrShUau, MetodoLogin_RgrShUau) VALUES (17510, 3, 0, 1, 0, 0, 0)")
-        Try
-            api.Postar("Seguranca/AlterarSenha", "{""usuario"":""U17510"",""senha"":""Casa1751""}")
-            Assert.Contains("caractere", alterar("ab"))
-            Assert.Contains("esta senha foi utilizada uma vez", alterar("Casa1751"))
-        Finally
-            api.Executar("DELETE FROM RegrasSenhaUAU WHERE Num_RgrShUau = 17510")
         End Try
     End Sub
 End Class
