@@ -365,6 +365,28 @@ Public Class PessoasTests
     End Sub
 
     ''' <summary>
+    ''' With e-mails set not to be repeated (WPermiteEmailDuplicado 'NAO'), a file whose two people have e-mails of which one
+    ''' only begins with the other (ana23801@exemplo.com and ana23801@exemplo.com.br) is not refused as naming one e-mail twice.
+    ''' </summary>
+    <Fact>
+    Public Sub ImportacaoComEmailQueSoComecaComODeOutraPessoaNaoERecusada()
+        api.Permitir("OBIMPORTADADOS")
+        api.Permitir("GECLI")
+        Dim pessoa = Function(nome As String, cpf As String, email As String) $"<Pessoa><Descricao>{nome}</Descricao><FisJur>0</FisJur><CpfCnpj><Cpf>{cpf}</Cpf></CpfCnpj>" &
+            $"<Email>{email}</Email><Endereco>Rua 23801</Endereco><Numero>10</Numero><Setor>Centro</Setor><Uf>GO</Uf><Cidade>Goiania</Cidade><HabilitaRiscoSacado>0</HabilitaRiscoSacado>" &
+            "<Codigo>0</Codigo><Telefones/><PessoaJuridica/><PessoaFisica><Valor>0</Valor></PessoaFisica></Pessoa>"
+        api.Executar("INSERT INTO ConfigGerais (Item_cfg, Configuracao_cfg, Valor_cfg) VALUES ('ConfGeral', 'WPermiteEmailDuplicado', 'NAO')")
+        Try
+            Dim resposta = api.Cliente.PostAsync("api/v1/Pessoas/ImportarDadosPessoasParaUau", New StringContent(JsonConvert.SerializeObject(New With {.xml = "<PessoaXSD>" &
+                pessoa("Ana 23801", "23801238024", "ana23801@exemplo.com") & pessoa("Ana 23802", "23802238079", "ana23801@exemplo.com.br") & "</PessoaXSD>"}), Text.Encoding.UTF8, "application/json")).Result
+            Assert.True(resposta.IsSuccessStatusCode, resposta.Content.ReadAsStringAsync().Result)
+        Finally
+            api.Executar("DELETE FROM ConfigGerais WHERE Item_cfg = 'ConfGeral' AND Configuracao_cfg = 'WPermiteEmailDuplicado'")
+        End Try
+        Assert.Equal(2, CInt(api.Executar("SELECT COUNT(*) FROM Pessoas WHERE Cpf_pes IN ('23801238024', '23802238079')")))
+    End Sub
+
+    ''' <summary>
     ''' An import refused for a person's data names that person (name - CPF) in each fault it reports: the CPF whose check
     ''' digits do not match and the sex outside 0 and 1.
     ''' </summary>

@@ -839,7 +839,7 @@ Public Class GerPessoasImpDados
 
                         EmailDuplicado = Enumerable.ToList(listaPessoas)
 
-                        If EmailDuplicado.Count > 0 AndAlso EmailDuplicado.Where(Function(pes As Pessoa) UCase(";" + pes.Email_pes).Contains(UCase(";" + strEmail(i)))).Count > 1 Then
+                        If EmailDuplicado.Count > 0 AndAlso EmailDuplicado.Where(Function(pes As Pessoa) UCase(";" + pes.Email_pes + ";").Contains(UCase(";" + strEmail(i) + ";"))).Count > 1 Then
 
                             MensagemErro += vbNewLine & "O e-mail [" & strEmail(i) & "] foi informado no arquivo para mais de uma pessoa. "
                             ResultadoExecucao.Sucesso = False
