@@ -600,6 +600,19 @@ Public Class PessoasTests
         Assert.Equal("1 55110 Importada 55110", api.Executar("SELECT CAST(COUNT(*) AS varchar) + ' ' + CAST(MAX(Cod_pes) AS varchar) + ' ' + MAX(Nome_pes) FROM Pessoas WHERE Cpf_pes = '55110551154'"))
     End Sub
 
+    ''' <summary>A person changed by an import under its CPF keeps the status, portal login and password the import does not carry.</summary>
+    <Fact>
+    Public Sub ImportacaoQueAlteraPessoaMantemStatusLoginESenha()
+        api.Permitir("OBIMPORTADADOS")
+        api.Permitir("GECLI")
+        api.Executar("INSERT INTO Pessoas (Cod_pes, Nome_pes, Tipo_pes, Cpf_pes, AtInat_pes, Status_pes, Login_pes, Senha_pes) VALUES (23860, 'Lia 23860', 0, '23860238698', 0, 1, 'lia23860web', 'S23860')")
+        Dim resposta = api.Cliente.PostAsync("api/v1/Pessoas/ImportarDadosPessoasParaUau", New StringContent(JsonConvert.SerializeObject(New With {.xml =
+            "<PessoaXSD><Pessoa><Descricao>Lia Importada 23860</Descricao><FisJur>0</FisJur><CpfCnpj><Cpf>23860238698</Cpf></CpfCnpj><HabilitaRiscoSacado>0</HabilitaRiscoSacado>" &
+            "<Codigo>0</Codigo><Telefones/><PessoaJuridica/><PessoaFisica><Valor>0</Valor></PessoaFisica></Pessoa></PessoaXSD>"}), Text.Encoding.UTF8, "application/json")).Result
+        Assert.True(resposta.IsSuccessStatusCode, resposta.Content.ReadAsStringAsync().Result)
+        Assert.Equal("Lia Importada 23860|1|lia23860web|S23860", api.Executar("SELECT Nome_pes + '|' + ISNULL(CAST(Status_pes AS varchar), '-') + '|' + ISNULL(Login_pes, '-') + '|' + ISNULL(Senha_pes, '-') FROM Pessoas WHERE Cod_pes = 23860"))
+    End Sub
+
     ''' <summary>A phone checked against the person's own list of two is the person's own (2, PessoaAtual) also when it is not the list's last.</summary>
     <Fact>
     Public Sub TelefoneDaListaDaPropriaPessoaNaoSoOUltimo()

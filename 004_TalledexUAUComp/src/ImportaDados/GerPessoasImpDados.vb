@@ -1324,6 +1324,10 @@ Public Class GerPessoasImpDados
 
         Try
 
+            ' An update starts from the stored row, as the PesFis, PesJur and address saves do:
+            ' AlterarPessoas writes every column it lists, the status, login and password among them.
+            If acaoReg = Enumeradores.AcaoRegistro.Alterar Then pessoasInfo = pessoasRepos.ConsultarPessoasPorChave(codPes).GetInfoData()
+
             With pessoasInfo
                 'Código Pessoa
                 .Cod_pes = codPes
