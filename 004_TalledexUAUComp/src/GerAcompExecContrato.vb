@@ -356,7 +356,7 @@ Partial Public Class GerAcompExecContrato
                                 qtdAcompanhadaItensCont = RetornarQtdeAcompanhada(acomp.Empresa_aec, acomp.Contrato_aec, itens.Item_itens)
                                 qtdItemCont = itens.Qtde_itens
 
-                                qtdeTotalAcompEquip = acompanhamentos.ListaAcomp.Where(Function(c) c.Serv_aec = acomp.Serv_aec _
+                                qtdeTotalAcompEquip = acompanhamentos.ListaAcomp.Where(Function(c) c.Serv_aec = acomp.Serv_aec AndAlso c.Item_aec = itens.Item_itens _
                                                             ).Select(Function(list) list).Sum(Function(x) x.QtdeAcomp_aec)
                             Else
                                 qtdAcompanhadaItensCont = RetornarQtdeAcompanhada(acomp.Empresa_aec, acomp.Contrato_aec, itens.Item_itens,
@@ -366,7 +366,7 @@ Partial Public Class GerAcompExecContrato
                                     qtdItemCont = estruturaContrato.Qtde_est
                                 End If
 
-                                qtdeTotalAcompEquip = acompanhamentos.ListaAcomp.Where(Function(c) c.Serv_aec = acomp.Serv_aec _
+                                qtdeTotalAcompEquip = acompanhamentos.ListaAcomp.Where(Function(c) c.Serv_aec = acomp.Serv_aec AndAlso c.Item_aec = itens.Item_itens _
                                                             ).Select(Function(list) list).Sum(Function(x) x.QtdeAcomp_aec)
 
 
@@ -383,8 +383,8 @@ Partial Public Class GerAcompExecContrato
                                 End If
                             End If
 
-                            ' Quantities pending in the list for this service count as used. This
-                            ' keeps a batch from filling an item past its contracted quantity.
+                            ' Quantities pending in the list for this item of the service count as
+                            ' used. This keeps a batch from filling an item past its contracted quantity.
                             qtdAcompanhadaItensCont = qtdAcompanhadaItensCont + qtdeTotalAcompEquip
                             ' This item's candidate quantity is whatever is still left to
                             ' distribute.

@@ -343,6 +343,27 @@ Public Class AcompContratosTests
         Assert.Equal("1 10|2 0|3 5", String.Join("|", gravados))
     End Sub
 
+    ''' <summary>
+    ''' A follow-up beyond its item's balance keeps the item's balance and passes the rest to the service's next item, which
+    ''' takes it within its own balance: 150 on item 1 of 100 leaves 100 on item 1 and 50 on item 2 of 100.
+    ''' </summary>
+    <Fact>
+    Public Sub ExcessoDoAcompanhamentoVaiAoOutroItemDoServicoDentroDoSeuSaldo()
+        api.Permitir("OBACCONT")
+        api.Executar("INSERT INTO Empresas (Codigo_emp, Desc_emp) VALUES (18301, 'Empresa 18301')")
+        api.Executar("INSERT INTO Obras (Empresa_obr, Cod_obr, Descr_obr) VALUES (18301, 'H183', 'Torre 18301')")
+        api.Executar("INSERT INTO Contratos (Empresa_cont, Cod_cont, Obra_cont, DtInicio_cont, DtFim_cont, Situacao_cont, Status_cont) VALUES (18301, 18301, 'H183', '2024-01-01', '2099-12-31', 0, 1)")
+        api.Executar("INSERT INTO ItensContrato (Empresa_itens, Contrato_itens, Item_itens, Serv_itens, Qtde_itens, Preco_itens) VALUES (18301, 18301, 1, 'S183', 100, 50), (18301, 18301, 2, 'S183', 100, 50)")
+
+        Dim resposta = JObject.Parse(api.Postar("AcompContratos/GravarAcompanhamentoContrato", "{""acomp_exec_contrato"":{""QtdeAcomp_aec"":150,""TipoTotalizacao_aec"":1,""Empresa_aec"":18301," &
+            """Contrato_aec"":18301,""Item_aec"":1,""Serv_aec"":""S183"",""Sequencia_aec"":"""",""CodItem_aec"":"""",""Porc_aec"":50,""DtInicio_aec"":""2024-03-01""," &
+            """DtFim_aec"":""2024-03-01"",""Status_aec"":0},""casadec_cont"":{""Qtde"":2,""Preco"":2,""Total"":2},""casadec_geral"":{""Qtde"":2,""Preco"":2,""Total"":2},""obra"":""H183"",""empresa_ativa"":18301}"))
+
+        Assert.True(resposta.Value(Of Boolean)("Sucesso"), resposta.ToString())
+        Dim gravados = Enumerable.Range(1, 2).Select(Function(i) $"{i} {CDbl(api.Executar($"SELECT COALESCE(SUM(Qtde_aec), 0) FROM AcompExecContrato WHERE Empresa_aec = 18301 AND Contrato_aec = 18301 AND Item_aec = {i}"))}")
+        Assert.Equal("1 100|2 50", String.Join("|", gravados))
+    End Sub
+
     ''' <summary>The service answers that it is connected.</summary>
     <Fact>
     Public Sub ServicoConectado()
