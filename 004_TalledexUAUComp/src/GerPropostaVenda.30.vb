@@ -112,9 +112,9 @@ Partial Public Class GerPropostaVenda
                 rsParc.MoveNext()
             End While
             rsParam = BuscaQtdParc(proposta) '---Quantidade de Parcelas da Proposta
-            While Not rsParc.EOF
-                AtualizaPropostaLogParcPorChave(rsParc.Fields("NumProp_ppar").Value, rsParc.Fields("GrupoParc_ppar").Value, rsParam.Fields("QtdeParc").Value) '---Atualiza cada parcela com a quantidade
-                rsParc.MoveNext()
+            While Not rsParam.EOF
+                AtualizaPropostaLogParcPorChave(rsParam.Fields("NumProp_ppar").Value, rsParam.Fields("GrupoParc_ppar").Value, rsParam.Fields("QtdeParc").Value) '---Atualiza cada parcela com a quantidade
+                rsParam.MoveNext()
             End While
             rsParc = Nothing
         Catch ex As Exception
