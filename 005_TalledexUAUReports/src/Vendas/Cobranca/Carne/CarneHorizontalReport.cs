@@ -771,7 +771,7 @@ namespace Talledex.UAU.Reports.Vendas.Cobranca.Carne
             this.xrLabel2.SizeF = new System.Drawing.SizeF(118.0741F, 8.907745F);
             this.xrLabel2.StylePriority.UseBorders = false;
             this.xrLabel2.StylePriority.UseFont = false;
-            this.xrLabel2.Text = "(-) Outros acréscimos";
+            this.xrLabel2.Text = "(+) Outros acréscimos";
             this.xrLabel2.WordWrap = false;
             // 
             // subBoleto
