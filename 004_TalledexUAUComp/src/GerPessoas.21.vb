@@ -218,7 +218,7 @@ Partial Public Class GerPessoas
             .AppendLine("sf.Moeda_SalF AS Moeda")
             .AppendLine("FROM Pessoas AS p")
             .AppendLine("LEFT JOIN SalarioFunc AS sf")
-            .AppendLine("ON sf.CodPes_SalF = p.cod_pes")
+            .AppendLine("ON sf.CodPes_SalF = p.cod_pes AND sf.NumCapRH_SalF IS NULL")
             .AppendLine("WHERE p." & tipo & " = " & codigo)
         End With
 
@@ -247,7 +247,7 @@ Partial Public Class GerPessoas
             .AppendLine("    sf.Moeda_SalF AS Moeda")
             .AppendLine("FROM PesFis AS p")
             .AppendLine("LEFT JOIN SalarioFunc AS sf")
-            .AppendLine("  ON sf.CodPes_SalF = p.cod_pf")
+            .AppendLine("  ON sf.CodPes_SalF = p.cod_pf AND sf.NumCapRH_SalF IS NULL")
             .AppendLine("WHERE p.cod_pf = " & codigo)
         End With
 
@@ -275,7 +275,7 @@ Partial Public Class GerPessoas
             .AppendLine("       sf.Moeda_SalF AS Moeda")
             .AppendLine("FROM Pessoas AS p")
             .AppendLine("LEFT JOIN SalarioFunc AS sf")
-            .AppendLine("  ON sf.CodPes_SalF = p.cod_pes")
+            .AppendLine("  ON sf.CodPes_SalF = p.cod_pes AND sf.NumCapRH_SalF IS NULL")
             .AppendLine("WHERE p.cpf_pes    = '" & Replace(cpf, "'", "''") & "'")
             If Not status = EnumAtInatPes.Todos Then
                 .AppendLine("  AND p.AtInat_pes = " & status)

@@ -836,6 +836,21 @@ Public Class PessoasTests
         Assert.Equal("Arquiteta 6100 R$", $"{dados("Cargo_pf")} {CDec(dados("Renda"))} {dados("Moeda")}")
     End Sub
 
+    ''' <summary>
+    ''' A person who is also an employee comes back once, by key, by its individual data and by its CPF, with its own income
+    ''' (the one with no employee record), not with the salary of its employee record.
+    ''' </summary>
+    <Fact>
+    Public Sub PessoaFuncionariaComSuaRendaSemOSalarioDoRegistro()
+        api.Executar("INSERT INTO Pessoas (Cod_pes, Nome_pes, Tipo_pes, Cpf_pes, AtInat_pes) VALUES (23950, 'Bruna Dias', 0, '23950000001', 0)")
+        api.Executar("INSERT INTO PesFis (Cod_pf, Sexo_pf) VALUES (23950, 1)")
+        api.Executar("INSERT INTO SalarioFunc (CodPes_SalF, Num_SalF, NumCapRH_SalF, Renda_SalF, Moeda_SalF) VALUES (23950, 1, NULL, 3200, 'R$'), (23950, 2, 23951, 7400, 'R$')")
+        For Each rota In {"Pessoas/ConsultarPessoaPorChave|{""codigo_pessoa"":23950}", "Pessoas/ConsultarDadosPessoaFisicaPorCodigo|{""codigopessoa_fis"":23950}",
+                          "Pessoas/ConsultarPessoasPorCPFCNPJ|{""cpf_cnpj"":""23950000001"",""status"":0}"}
+            Assert.Equal({"3200"}, Linhas(rota.Split("|"c)(0), rota.Split("|"c)(1)).Select(Function(p) CDec(p("Renda")).ToString(Globalization.CultureInfo.InvariantCulture)))
+        Next
+    End Sub
+
     ''' <summary>A person's address of one type by key; the types of its addresses, those with a street only; its phones.</summary>
     <Fact>
     Public Sub EnderecoTiposDeEnderecoETelefonesDaPessoa()
