@@ -26,7 +26,8 @@ Public Class BancoHorasTests
     ''' <summary>
     ''' An entry posted after the 12th of its month passes the format check (the site's dates are day first) and, for an
     ''' employee of a union whose hour bank is in force for the company, is stored on the employee's record found by
-    ''' company, work and registration: the next sequence, its type, hours and minutes, and the union's bank.
+    ''' company, work and registration: the next sequence, its type, hours and minutes, and the union's bank. A rescission
+    ''' of February, never reverted, does not refuse this entry of May.
     ''' </summary>
     <Fact>
     Public Sub LancamentoDoDiaVinteGravadoNoRegistroDoFuncionario()
@@ -37,6 +38,7 @@ Public Class BancoHorasTests
                      "VALUES (32401, 32400, 32400, 'BH324', '32400', 32402, '0', '2024-01-02')")
         api.Executar("INSERT INTO BancoHoraSindicato (CodBch_bhs, CodSind_bhs, CodEmp_bhs, DataInicio_bhs) VALUES (32403, 32402, 32400, '2024-01-01')")
         api.Executar("INSERT INTO CapRHBancoHoras (NumSeq_CapRhBH, NumCapRh_CapRhBH, DataFolha_CapRhBH, TipoLanc_CapRhBH, Quantidade_CapRhBH) VALUES (1, 32401, '2024-04-01', 1, 1)")
+        api.Executar("INSERT INTO Rescisao (NumCapRH_Res, Num_Res, DataRescisao_Res, Complementar_Res) VALUES (32401, 1, '2024-02-15', 0)")
 
         Dim resposta = api.Cliente.PostAsync("api/v1/BancoHoras/LancarBancoHorasFuncionario", New StringContent(
             "{""ListaBancoHoras"":[{""Empresa"":32400,""Obra"":""BH324"",""Tipo"":0,""Matricula"":32400,""MesFolha"":""01/05/2024""," &
@@ -146,24 +148,5 @@ Public Class BancoHorasTests
         lancar(5920, "01:00")
 
         Assert.Equal("59201 59211", CStr(api.Executar("SELECT GROUP_CONCAT(NumCapRh_CapRhBH, ' ') FROM (SELECT NumCapRh_CapRhBH FROM CapRHBancoHoras WHERE NumCapRh_CapRhBH IN (59201, 59211) ORDER BY 1)")))
-    End Sub
-
-    ''' <summary>An entry of May 2024 is refused for a rescission only when the employee has one in May: one of February, never reverted, leaves it stored.</summary>
-    <Fact>
-    Public Sub LancamentoNaoRecusadoPorRescisaoDeMesAnterior()
-        api.Permitir("FLMOVBANCOHORA")
-        api.Executar("INSERT INTO Pessoas (Cod_pes, Nome_pes) VALUES (23516, 'RUI DO BANCO')")
-        api.Executar("INSERT INTO EmpRH (Empresa_erh, DataUltMes_erh) VALUES (23516, '2024-04-01')")
-        api.Executar("INSERT INTO CapacitacaoRH (Num_CapRH, CodPes_CapRH, Empresa_CapRH, Obra_CapRH, MatFunc_CapRH, CodPesSind_CapRh, CodSitF_CapRH, DtAdimissao_CapRH) " &
-                     "VALUES (23517, 23516, 23516, 'BH235', '23516', 23518, '0', '2024-01-02')")
-        api.Executar("INSERT INTO BancoHoraSindicato (CodBch_bhs, CodSind_bhs, CodEmp_bhs, DataInicio_bhs) VALUES (23519, 23518, 23516, '2024-01-01')")
-        api.Executar("INSERT INTO Rescisao (NumCapRH_Res, Num_Res, DataRescisao_Res, Complementar_Res) VALUES (23517, 1, '2024-02-15', 0)")
-
-        Dim resposta = api.Cliente.PostAsync("api/v1/BancoHoras/LancarBancoHorasFuncionario", New StringContent(
-            "{""ListaBancoHoras"":[{""Empresa"":23516,""Obra"":""BH235"",""Tipo"":0,""Matricula"":23516,""MesFolha"":""01/05/2024""," &
-            """HorasMinutosLanc"":""02:30"",""DataLancamento"":""2024-05-20T08:00:00""}]}", Text.Encoding.UTF8, "application/json")).Result
-
-        Assert.Equal(HttpStatusCode.OK, resposta.StatusCode)
-        Assert.Equal(1, CInt(api.Executar("SELECT COUNT(*) FROM CapRHBancoHoras WHERE NumCapRh_CapRhBH = 23517")))
     End Sub
 End Class
