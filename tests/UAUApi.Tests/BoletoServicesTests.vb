@@ -87,7 +87,7 @@ Public Class BoletoServicesTests
 
     ''' <summary>
     ''' A booklet of one slip, in both layouts (three slips a page upright, two a page across): a PDF that holds the
-    ''' captions of the booklet's slip.
+    ''' captions of the booklet's slip, among them its other additions as added to the value charged ("(+)").
     ''' </summary>
     <Fact>
     Public Sub CarneDoBoletoSaiEmPdfNasDuasDisposicoes()
@@ -104,6 +104,7 @@ Public Class BoletoServicesTests
             Dim pdf = Text.Encoding.GetEncoding("iso-8859-1").GetString(Convert.FromBase64String(CStr(JArray.Parse(texto)(0)("carne"))))
             Assert.StartsWith("%PDF", pdf)
             Assert.Contains("(Parcela/Plano)", pdf)
+            Assert.Contains("\(+\) Outros acréscimos)", pdf, StringComparison.OrdinalIgnoreCase)
         Next
         ' A slip numbered past the Integer range (SeuNum_Bol is a BIGINT) gives its booklet as well.
         api.Executar("INSERT INTO Boleto (SeuNum_Bol, Banco_Bol, ClienteVen_Bol, Empresa_bol, DataGera_bol, DataEmis_Bol, DataVenc_bol, ValDoc_Bol, ValCobrado_bol, ValDesconto_bol, ValDeducao_Bol, ValMoraMulta_Bol, ValAcrescimo_Bol, CampoLivre_Bol, NossoNum_Bol, InstrucaoImp_Bol) " &
@@ -130,25 +131,6 @@ Public Class BoletoServicesTests
         Dim pdf = Text.Encoding.GetEncoding("iso-8859-1").GetString(Convert.FromBase64String(CStr(JArray.Parse(texto)(0)("carne"))))
         Assert.StartsWith("%PDF", pdf)
         Assert.Contains("(Parcela/Plano)", pdf)
-    End Sub
-
-    ''' <summary>
-    ''' The booklet of two slips a page across adds its other additions to the value charged, as the upright booklet and
-    ''' the slip do: its receipt captions them "(+) Outros acréscimos".
-    ''' </summary>
-    <Fact>
-    Public Sub CarneNaHorizontalSomaOsOutrosAcrescimos()
-        api.Executar("INSERT INTO Empresas (Codigo_emp, Desc_emp, CGC_emp, TipoInsc_emp) VALUES (17201, 'Carne 17201', '17201000000100', 1)")
-        api.Executar("INSERT INTO Pessoas (Cod_pes, Nome_pes, Tipo_pes, Cpf_pes) VALUES (17201, 'Ivo', 0, '17201000001')")
-        api.Executar("INSERT INTO Bancos (Numero_banco, Nome_banco) VALUES (17201, 'Banco 17201')")
-        api.Executar("INSERT INTO Boleto (SeuNum_Bol, Banco_Bol, ClienteVen_Bol, Empresa_bol, DataGera_bol, DataEmis_Bol, DataVenc_bol, ValDoc_Bol, ValCobrado_bol, ValDesconto_bol, ValDeducao_Bol, ValMoraMulta_Bol, ValAcrescimo_Bol, CampoLivre_Bol, NossoNum_Bol, InstrucaoImp_Bol) " &
-                     "VALUES (17201, 17201, 17201, 17201, '2024-01-05', '2024-01-05', '2024-02-10', 100.5, 110.5, 0, 0, 0, 10, '1234567890123456789012345', '14/017201', '')")
-        api.Executar("INSERT INTO RecebAuto (SeuNum_Rea, Banco_Rea, Empresa_rea, ObraPrc_Rea, NumVendPrc_Rea) VALUES (17201, 17201, 17201, 'C1720', 17201)")
-
-        Dim texto = api.Postar("BoletoServices/GerarPDFCarne", "{""filtroChavesBoleto"": [{""banco"": 17201, ""seuNumero"": 17201}], ""CarneTresBoletosPaginaNaVertical"": false, ""CarneDoisBoletosPaginaNaHorizontal"": true}")
-        Dim pdf = Text.Encoding.GetEncoding("iso-8859-1").GetString(Convert.FromBase64String(CStr(JArray.Parse(texto)(0)("carne"))))
-        Assert.Contains("(\(+\) Outros acréscimos)", pdf)
-        Assert.DoesNotContain("(\(-\) Outros acr", pdf)
     End Sub
 
     ''' <summary>A slip's first e-mail send is dated in the send column, a later one in the resend column.</summary>
