@@ -582,12 +582,15 @@ Public Class PessoasTests
         Assert.Equal(0, CInt(api.Executar("SELECT COUNT(*) FROM Pessoas WHERE Nome_pes = 'Rita 55100'")))
     End Sub
 
-    ''' <summary>With inactive people counted for documents (WValidarCpfCnpjPesInativa Sim), a person imported under an inactive person's CPF changes that person instead of adding another.</summary>
+    ''' <summary>
+    ''' With inactive people counted for documents (WValidarCpfCnpjPesInativa Sim), a person imported under an inactive person's CPF changes that person instead of adding another,
+    ''' and the person keeps the status, portal login and password the import does not carry.
+    ''' </summary>
     <Fact>
     Public Sub ImportacaoAlteraPessoaInativaDoCpfQuandoInativasContam()
         api.Permitir("OBIMPORTADADOS")
         api.Permitir("GECLI")
-        api.Executar("INSERT INTO Pessoas (Cod_pes, Nome_pes, Tipo_pes, Cpf_pes, AtInat_pes) VALUES (55110, 'Inativa 55110', 0, '55110551154', 1)")
+        api.Executar("INSERT INTO Pessoas (Cod_pes, Nome_pes, Tipo_pes, Cpf_pes, AtInat_pes, Status_pes, Login_pes, Senha_pes) VALUES (55110, 'Inativa 55110', 0, '55110551154', 1, 1, 'ina55110web', 'S55110')")
         api.Executar("INSERT INTO ConfigGerais (Item_cfg, Configuracao_cfg, Valor_cfg) VALUES ('ConfGeral', 'WValidarCpfCnpjPesInativa', 'Sim')")
         Try
             Dim resposta = api.Cliente.PostAsync("api/v1/Pessoas/ImportarDadosPessoasParaUau", New StringContent(JsonConvert.SerializeObject(New With {.xml =
@@ -598,19 +601,7 @@ Public Class PessoasTests
             api.Executar("DELETE FROM ConfigGerais WHERE Item_cfg = 'ConfGeral' AND Configuracao_cfg = 'WValidarCpfCnpjPesInativa'")
         End Try
         Assert.Equal("1 55110 Importada 55110", api.Executar("SELECT CAST(COUNT(*) AS varchar) + ' ' + CAST(MAX(Cod_pes) AS varchar) + ' ' + MAX(Nome_pes) FROM Pessoas WHERE Cpf_pes = '55110551154'"))
-    End Sub
-
-    ''' <summary>A person changed by an import under its CPF keeps the status, portal login and password the import does not carry.</summary>
-    <Fact>
-    Public Sub ImportacaoQueAlteraPessoaMantemStatusLoginESenha()
-        api.Permitir("OBIMPORTADADOS")
-        api.Permitir("GECLI")
-        api.Executar("INSERT INTO Pessoas (Cod_pes, Nome_pes, Tipo_pes, Cpf_pes, AtInat_pes, Status_pes, Login_pes, Senha_pes) VALUES (23860, 'Lia 23860', 0, '23860238698', 0, 1, 'lia23860web', 'S23860')")
-        Dim resposta = api.Cliente.PostAsync("api/v1/Pessoas/ImportarDadosPessoasParaUau", New StringContent(JsonConvert.SerializeObject(New With {.xml =
-            "<PessoaXSD><Pessoa><Descricao>Lia Importada 23860</Descricao><FisJur>0</FisJur><CpfCnpj><Cpf>23860238698</Cpf></CpfCnpj><HabilitaRiscoSacado>0</HabilitaRiscoSacado>" &
-            "<Codigo>0</Codigo><Telefones/><PessoaJuridica/><PessoaFisica><Valor>0</Valor></PessoaFisica></Pessoa></PessoaXSD>"}), Text.Encoding.UTF8, "application/json")).Result
-        Assert.True(resposta.IsSuccessStatusCode, resposta.Content.ReadAsStringAsync().Result)
-        Assert.Equal("Lia Importada 23860|1|lia23860web|S23860", api.Executar("SELECT Nome_pes + '|' + ISNULL(CAST(Status_pes AS varchar), '-') + '|' + ISNULL(Login_pes, '-') + '|' + ISNULL(Senha_pes, '-') FROM Pessoas WHERE Cod_pes = 23860"))
+        Assert.Equal("1|ina55110web|S55110", api.Executar("SELECT ISNULL(CAST(Status_pes AS varchar), '-') + '|' + ISNULL(Login_pes, '-') + '|' + ISNULL(Senha_pes, '-') FROM Pessoas WHERE Cod_pes = 55110"))
     End Sub
 
     ''' <summary>A phone checked against the person's own list of two is the person's own (2, PessoaAtual) also when it is not the list's last.</summary>
