@@ -466,7 +466,7 @@ Partial Public Class GerAcompExecContrato
 					infoOrc = CType(ConsultarAcompExeOrcamentoPorChave(acomp.Empresa_aec, acomp.Contrato_aec, acomp.Cod_aec), AcompExeOrcamento).GetInfoData
 					' If the previous budget link carried a month, that month's measurement is
 					' removed before the link is deleted and recreated.
-					If Not infoOrc.IsColumnNull("MesPl_AcOrc") Then RemoverAcompanhamentoMesAlterado(acomp.Empresa_aec, obra, acomp.numeroOrcamento, acomp.Serv_aec, acomp.itemOrcamento, infoOrc.MesPl_AcOrc, acomp.QtdeAcomp_aec, acomp.Cod_aec)
+					If Not infoOrc.IsColumnNull("MesPl_AcOrc") Then RemoverAcompanhamentoMesAlterado(acomp.Empresa_aec, obra, infoOrc.NumOrca_AcOrc, acomp.Serv_aec, infoOrc.Item_AcOrc, infoOrc.MesPl_AcOrc, acomp.QtdeAcomp_aec, acomp.Cod_aec)
 
 					ExcluirAcomExeOrcamentoPorChave(acomp.Empresa_aec, acomp.Contrato_aec, acomp.Cod_aec)
 					validadeAcomp = GravarAcompContratoComVinculoOrcamento(tpAcao, acomp, obra, usuarioLogado, casaDecContrato.Qtde)
