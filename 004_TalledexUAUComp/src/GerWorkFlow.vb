@@ -777,7 +777,8 @@ Public Class GerWorkFlow
                         pendenciaNovaInfo.Desc_pen = "IDENTIFICADOR: " & idPessoa & " " & NomePessoas & vbCrLf & _
                         passosPend.DefaultView.Fields.Item(PassoWorkflowPend.ColumnNames.Obs_pwfp).Value
                     Else
-                        pendenciaNovaInfo.Desc_pen = "IDENTIFICADOR: " & passosPend.DefaultView.Fields.Item(Repositorio.Pendencia.ColumnNames.NumDoc_pen.Replace("_pen", "")).Value
+                        pendenciaNovaInfo.Desc_pen = "IDENTIFICADOR: " & passosPend.DefaultView.Fields.Item(Repositorio.Pendencia.ColumnNames.NumDoc_pen.Replace("_pen", "")).Value & vbCrLf & _
+                        passosPend.DefaultView.Fields.Item(PassoWorkflowPend.ColumnNames.Obs_pwfp).Value
                     End If
 
                     pendenciaNovaInfo.QuemL_pen = passosPend.DefaultView.Fields.Item(Repositorio.Pendencia.ColumnNames.QuemL_pen.Replace("_pen", "")).Value

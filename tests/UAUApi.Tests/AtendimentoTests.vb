@@ -494,7 +494,7 @@ Public Class AtendimentoTests
         Assert.Equal(25311, CInt(api.Executar("SELECT CodPes_atd FROM Atendimento WHERE CodCateg_atd = 'AT25311' AND Empresa_atd = 25311 AND Obra_atd = 'A2531'")))
     End Sub
 
-    ''' <summary>Resolving a workflow step's pendency gives the next step's responsible an open pendency, which that step keeps as its own, and the step after none yet; resolving that pendency, as it is stored, gives the third step's responsible one in turn.</summary>
+    ''' <summary>Resolving a workflow step's pendency gives the next step's responsible an open pendency, described by the document's identifier and that step's note, which that step keeps as its own, and the step after none yet; resolving that pendency, as it is stored, gives the third step's responsible one in turn.</summary>
     <Fact>
     Public Sub CadaPendenciaResolvidaDoWorkflowGeraADoPassoSeguinte()
         api.Executar("INSERT INTO Usuarios (Login_usr, Nome_usr, RepresentaGrupo_usr, RepresentaDepartamento_usr) VALUES ('wf125a', 'Passo 12501', 0, 0), ('wf125b', 'Passo 12502', 0, 0), ('wf125c', 'Passo 12503', 0, 0)")
@@ -512,8 +512,9 @@ Public Class AtendimentoTests
                        End Sub
 
         resolver("wf125a", "2026-09-01T08:00:00", 1)
-        Dim numSegundo = api.Executar("SELECT Num_pen FROM Pendencia WHERE QuemR_Pen = 'wf125b' AND Status_pen = 0 AND NumDoc_pen = '12500' AND Desc_pen = 'IDENTIFICADOR: 12500' AND QuemL_pen = 'lanc125'")
+        Dim numSegundo = api.Executar("SELECT Num_pen FROM Pendencia WHERE QuemR_Pen = 'wf125b' AND Status_pen = 0 AND NumDoc_pen = '12500' AND QuemL_pen = 'lanc125'")
         Assert.NotNull(numSegundo)
+        Assert.Equal("IDENTIFICADOR: 12500" & vbCrLf & "Orcar", CStr(api.Executar("SELECT Desc_pen FROM Pendencia WHERE QuemR_Pen = 'wf125b'")))
         Assert.Equal(CLng(numSegundo), CLng(api.Executar("SELECT NumPen_pwfp FROM PassoWorkflowPend WHERE NumVtwf_pwfp = 12500 AND NumPasso_pwfp = 2 AND QuemRPen_pwfp = 'wf125b'")))
         Assert.Equal(0L, CLng(api.Executar("SELECT COUNT(*) FROM Pendencia WHERE QuemR_Pen = 'wf125c'")))
 
