@@ -155,9 +155,9 @@ Partial Public Class GerProcessoPagamento
 
             '6)                   Alçadas -> Aprovação do Processo de Pagamento (Vincular ao Evento Aprovação de Emissão)
             If aprovarProcesso = StatusAprovacaoProcesso.Sim Then
-                ' The approval limit is checked against the instalment value. A failed result is
+                ' The approval limit is checked against the instalment's amount to pay. A failed result is
                 ' returned as is, with its own message.
-                resultPagDuplicado = Alcadas.ValidaAlcadaUsuario(codEmpresa, codObra, numeroProcesso, numeroParcela, Parc_ProcRepositorio.ValorParc_Proc, loginUsuario, GerAlcada.EnumTipoAlcada.AprovacaodeProcessodePagamento, 0)
+                resultPagDuplicado = Alcadas.ValidaAlcadaUsuario(codEmpresa, codObra, numeroProcesso, numeroParcela, (Parc_ProcRepositorio.ValorParc_Proc + Parc_ProcRepositorio.AcrescParc_Proc) - Parc_ProcRepositorio.DescParc_Proc, loginUsuario, GerAlcada.EnumTipoAlcada.AprovacaodeProcessodePagamento, 0)
                 If Not resultPagDuplicado.Sucesso Then
                     Return resultPagDuplicado
                 End If
@@ -264,6 +264,8 @@ Partial Public Class GerProcessoPagamento
             Parc_ProcRepositorio.Query.AddResultColumn("StatusParc_proc")
             Parc_ProcRepositorio.Query.AddResultColumn("ConfEmissao_Proc")
             Parc_ProcRepositorio.Query.AddResultColumn("ValorParc_Proc")
+            Parc_ProcRepositorio.Query.AddResultColumn("AcrescParc_Proc")
+            Parc_ProcRepositorio.Query.AddResultColumn("DescParc_Proc")
             Parc_ProcRepositorio.Where.Empresa_proc.Value = codEmpresa
             Parc_ProcRepositorio.Where.Obra_Proc.Value = codObra
             Parc_ProcRepositorio.Where.NumParc_Proc.Value = numeroParcela

@@ -38,6 +38,26 @@ Public Class ProcessoPagamentoTests
         Assert.Equal(1, CInt(api.Executar("SELECT ConfEmissao_Proc FROM Parc_Proc WHERE Empresa_proc = 3003 AND NumParc_Proc = 1")))
     End Sub
 
+    ''' <summary>
+    ''' An approval is held to the user's approval limit (type 16) by the amount to pay, as the list of installments to
+    ''' approve is: 300 plus 100 of additions (400) over a limit of 350 is refused and nothing is recorded.
+    ''' </summary>
+    <Fact>
+    Public Sub AprovacaoAcimaDaAlcadaPeloValorAPagarRecusada()
+        PermitirAprovar("U17701")
+        api.Executar("INSERT INTO Empresas (Codigo_emp, Desc_emp) VALUES (17701, 'Empresa 17701')")
+        api.Executar("INSERT INTO Alcada (Empresa_alc, Login_alc, Tipo_alc, Valor_alc) VALUES (17701, 'U17701', 16, 350)")
+        api.Executar("INSERT INTO Dados_Proc (Empresa_proc, Obra_Proc, Num_Proc, TipoDoc_Proc, Contrato_Proc) VALUES (17701, '17701', 1, 1, 0)")
+        api.Executar("INSERT INTO Parc_Proc (Empresa_proc, Obra_Proc, Num_Proc, NumParc_Proc, StatusParc_proc, ValorParc_Proc, AcrescParc_Proc, DescParc_Proc, ConfEmissao_Proc) VALUES (17701, '17701', 1, 1, 0, 300, 100, 0, 0)")
+        Dim resposta = api.Cliente.PostAsync("api/v1/ProcessoPagamento/AprovarProcesso", New StringContent(
+            "{""cod_empresa"":17701,""cod_obra"":""17701"",""numero_processo"":""1"",""numero_parcela"":""1"",""tipo_processo"":0,""aprovaro_processo"":1,""login_usuario"":""U17701""}",
+            Text.Encoding.UTF8, "application/json")).Result
+
+        Assert.Equal(Net.HttpStatusCode.BadRequest, resposta.StatusCode)
+        Assert.Contains("Valor do processo: 400", resposta.Content.ReadAsStringAsync().Result)
+        Assert.Equal(0, CInt(api.Executar("SELECT COUNT(*) FROM AprovEmissao WHERE Empresa_apv = 17701")))
+    End Sub
+
     ''' <summary>An installment's payment remark is changed, and the process's department is moved to another.</summary>
     <Fact>
     Public Sub ObservacaoDaParcelaEDepartamentoDoProcessoAlterados()
