@@ -43,6 +43,7 @@ Partial Public Class AtualizacaoInsumosEmLote
                     resultado.Mensagem = "O código do insumo está em formato inválido, deve ter o tamanho máximo de 10."
                 Else
                     info.codigo = info.codigo.Trim
+                    insumosGeral = gerInsumosGeral.ConsultarInsumosGeralPorChave(info.codigo)
                     ' A flagged code change means a new code, which must be free in both the
                     ' composition and input registers. An unflagged code identifies an existing
                     ' input, so it must already exist.

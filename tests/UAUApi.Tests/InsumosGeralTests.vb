@@ -221,4 +221,21 @@ Public Class InsumosGeralTests
         Assert.Equal("Manta asfaltica 13560", api.Executar("SELECT Descr_ins FROM InsumosGeral WHERE Cod_ins = 'I13560'"))
         Assert.Equal("Norma 13560 Criterio 13560 1", api.Executar("SELECT ISNULL(Especi_ins, '') + ' ' + ISNULL(Crite_ins, '') + ' ' + CAST(Verifi_ins AS VARCHAR) FROM insumossgq WHERE CodInsumo_ins = 'I13560'"))
     End Sub
+
+    ''' <summary>
+    ''' A labour supply (group 1) sent with only its control set to 2 (budget) is refused, as a labour supply may not be
+    ''' controlled by budget, and keeps its control by quantity: the check takes the group stored when none is sent.
+    ''' </summary>
+    <Fact>
+    Public Sub InsumoDeMaoDeObraNaoPassaAControlePorVerba()
+        api.Permitir("OBINSGER")
+        api.Executar("INSERT INTO ConfigGerais (Item_cfg, Configuracao_cfg, Valor_cfg) SELECT 'ConfGeral', 'WPreUnitCasasDec', '4' WHERE NOT EXISTS (SELECT 1 FROM ConfigGerais WHERE Item_cfg = 'ConfGeral' AND Configuracao_cfg = 'WPreUnitCasasDec')")
+        api.Executar("INSERT INTO InsumosGeral (Cod_ins, Descr_ins, AtInat_ins, Tipo_ins, G1G2_ins) VALUES ('I14504', 'Pedreiro 14504', 0, 1, 1)")
+
+        Dim resposta = api.Cliente.PostAsync("api/v1/InsumosGeral/AtualizarInsumosGeral", New StringContent("{""listaInsumosAtualizar"":[{""codigo"":""I14504"",""controle"":""2""}]}",
+            Text.Encoding.UTF8, "application/json")).Result
+
+        Assert.Contains("Insumo do grupo 1 - Mão de obra não pode ter o tipo de controle 2 - Verba.", resposta.Content.ReadAsStringAsync().Result)
+        Assert.Equal(1, CInt(api.Executar("SELECT G1G2_ins FROM InsumosGeral WHERE Cod_ins = 'I14504'")))
+    End Sub
 End Class
