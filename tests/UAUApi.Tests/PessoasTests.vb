@@ -796,6 +796,18 @@ Public Class PessoasTests
                                                 String.Join("|", p("ListaDadosPessoaEndereco").Select(Function(e) CStr(e("EnderecoPessoa"))))))
     End Sub
 
+    ''' <summary>People found by a condition come back each with its own income, not all with the income of the first one who has one.</summary>
+    <Fact>
+    Public Sub PessoasPorCondicaoCadaUmaComSuaRenda()
+        api.Executar("INSERT INTO Pessoas (Cod_pes, Nome_pes, Tipo_pes) VALUES (16310, 'Irene Prado', 0), (16311, 'Otavio Prado', 0)")
+        api.Executar("INSERT INTO PesFis (Cod_pf, Sexo_pf) VALUES (16310, 1), (16311, 0)")
+        api.Executar("INSERT INTO SalarioFunc (CodPes_SalF, Num_SalF, NumCapRH_SalF, Renda_SalF, Moeda_SalF) VALUES (16310, 1, NULL, 2100, 'R$'), (16311, 1, NULL, 5300, 'US$')")
+
+        Dim pessoas = JArray.Parse(api.Postar("Pessoas/ConsultarPessoasPorCondicao", "{""condicaoConsultarPessoa"":""cod_pes IN (16310, 16311)""}"))
+        Assert.Equal({"16310 2100 R$", "16311 5300 US$"},
+                     pessoas.Select(Function(p) $"{p("CodigoPessoa")} {CDec(p("ListaDadosPessoFisica")(0)("Renda")).ToString(Globalization.CultureInfo.InvariantCulture)} {p("ListaDadosPessoFisica")(0)("Moeda")}"))
+    End Sub
+
     ''' <summary>A person read by key comes back with its income, and the LGPD audit logs the read (0) in the API's people context.</summary>
     <Fact>
     Public Sub PessoaLidaPelaChaveComRendaEAuditada()

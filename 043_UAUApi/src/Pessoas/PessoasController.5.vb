@@ -104,7 +104,6 @@ Namespace Pessoas
                     Return BadRequest("Verifique os parâmetros da requisição.")
                 End If
                 _repPessoas = _gerpessoa.ConsultarPessoasPorCondicao(request.condicaoConsultarPessoa)
-                Dim _repMoedaPessoaFisica As Talledex.UAU.Repositorio.SalarioFunc = _gerpessoa.ConsultarMoedaEValorPorCondicao(request.condicaoConsultarPessoa)
                 If _repPessoas.RowCount > 0 Then
                     Do While Not _repPessoas.DefaultView.EOF
                         If _codPessoa <> _repPessoas.Cod_pes Then
@@ -114,6 +113,7 @@ Namespace Pessoas
                             If _repPessoas.Tipo_pes = 0 Then
                                 _pessoaFisica = PreencherObjetoRetornoPessoaFisica(_repPessoas)
 
+                                Dim _repMoedaPessoaFisica As Talledex.UAU.Repositorio.SalarioFunc = _gerpessoa.ConsultarRendaMoedaPessoa(_repPessoas.Cod_pes)
                                 If _repMoedaPessoaFisica.RowCount > 0 Then
                                     _pessoaFisica = PreencherObjetoRetornoPessoaFisicaMoedaRenda(_repMoedaPessoaFisica, _pessoaFisica)
                                 End If
