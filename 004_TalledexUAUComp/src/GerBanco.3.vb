@@ -71,7 +71,7 @@ Partial Public Class GerBanco
             ' The person's account is deleted before its process payment data.
             bRepositorio.Delete(agencia, banco, conta, pesbanco)
             'Exlui os dados bancario do processo
-            ExcluirDadosBancariosProcesso(pesbanco, banco, conta)
+            ExcluirDadosBancariosProcesso(pesbanco, banco, agencia, conta)
 
             Return resultado
         Catch ex As Exception
@@ -79,7 +79,7 @@ Partial Public Class GerBanco
         End Try
     End Function
 
-    Private Function ExcluirDadosBancariosProcesso(ByVal codPessoa As Integer, ByVal banco As Short, ByVal conta As String) As Boolean
+    Private Function ExcluirDadosBancariosProcesso(ByVal codPessoa As Integer, ByVal banco As Short, ByVal agencia As String, ByVal conta As String) As Boolean
         Try
             ' A missing person code, bank or account leaves nothing to match, so this reports
             ' success without running the delete.
@@ -92,10 +92,13 @@ Partial Public Class GerBanco
 DELETE FROM DadosBancarioParcProc
 WHERE  CodPessoa_dbp = {0}
    AND Banco_dbp     = {1}
+   AND Agencia_dbp   = @Agencia
    AND Conta_dbp     ='{2}';",
                           codPessoa, banco, conta.Trim.Replace("'", "''"))
 
-            dados.ExecuteSql(sql, Nothing, CommandTypeEnum.adCmdText)
+            Dim parametros As New System.Collections.Specialized.ListDictionary
+            parametros.Add(UAUADODBUtil.CriaADODBAParameter("@Agencia", SqlDbType.VarChar, 10), agencia.Trim)
+            dados.ExecuteSql(sql, parametros, CommandTypeEnum.adCmdText)
 
             Return True
         Catch ex As Exception
