@@ -197,8 +197,8 @@ Partial Public Class GerIntegracaoSPC
 
     ''' <summary>
     ''' Only operators tied to this company and obra are tried, and the first one that yields both a
-    ''' name and a password wins. The password is returned as stored; only the Boa Vista path
-    ''' decrypts it.
+    ''' name and a password wins. The password is returned as ObterOperador reads it, already
+    ''' decrypted.
     ''' </summary>
     Private Function ObterOperadorValidoParaUsuario(ByVal inadimplenciaDTO As DTOInadimplencia, ByVal idEmpresa As Int64, ByVal obra As String, ByVal usuario As String) As DTOInadimplenciaOperador
         Try
@@ -385,9 +385,6 @@ Partial Public Class GerIntegracaoSPC
                     ValidarUsuarioDoOperador(oper, usuario, solicitante, codAcesso, senha)
 
                     If Not String.IsNullOrEmpty(solicitante) AndAlso Not String.IsNullOrEmpty(codAcesso) AndAlso Not String.IsNullOrEmpty(senha) Then
-                        ' Decryption happens only after the empty-value checks, so an empty stored
-                        ' password never reaches the AES decryptor.
-                        senha = FabricaServicos.CriarInstanciaObjeto(Of IUAUCriptografia).AlgorithmAes.Descriptografar(senha)
                         Return New DTOOperadorSpcBoaVista With {
                             .Solicitante = solicitante,
                             .CodAcesso = codAcesso,

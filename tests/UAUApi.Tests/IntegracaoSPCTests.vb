@@ -114,6 +114,30 @@ Public Class IntegracaoSPCTests
         Assert.Equal(3, CInt(JObject.Parse(CStr(api.Executar("SELECT Valor_intc FROM IntegracaoConfig WHERE Configuracao_intc = 'CFG-NEGATIVACAO' AND Valor_intc LIKE '%26022%'")))("TipoDocumento")))
     End Sub
 
+    ''' <summary>
+    ''' An installment sent to SPC Boa Vista under a configuration of the current layout goes on with the operator the user
+    ''' may use, whose stored password is read once: the remittance then checks the holder (here refused for lacking the
+    ''' birth date and address) instead of failing on the password.
+    ''' </summary>
+    <Fact>
+    Public Sub RemessaSPCUsaOOperadorDaConfiguracaoComASenhaGravada()
+        ' The BI sign-in route stores what it is given ciphered as every stored password is: its value serves as the operator's.
+        api.Postar("ConfigGerais/ConfigUserBIUAU", "{""UsuarioUAU"":""U15520"",""UsuarioBI"":""op15520"",""SenhaBI"":""s15520""}")
+        Dim senha = CStr(api.Executar("SELECT Valor_cfg FROM ConfigUsuarios WHERE Usuario_cfg = 'U15520' AND Configuracao_cfg = 'BIUAU'"))
+        api.Executar("INSERT INTO Empresas (Codigo_emp, Desc_emp) VALUES (15520, 'SPC 15520')")
+        api.Executar("INSERT INTO Integracao (Num_int, Nome_int, Ativo_int) VALUES (15520, 'SPCBoaVista', 1)")
+        api.Executar("INSERT INTO IntegracaoConfig (Num_intc, NumInt_intc, Configuracao_intc, Valor_intc, Ativo_intc) VALUES " &
+            "(15521, 15520, 'CFG-NEGATIVACAO-OP', '{""Integradora"":1,""Operador"":""S15520"",""CodAcesso"":""15520"",""Senha"":""" & senha & """,""CodEmpVinculada"":0," &
+            """Empreendimentos"":[{""Empresa"":""15520"",""Obra"":""S1552""}],""Usuarios"":[{""Login"":""API""}]}', 1), " &
+            "(15522, 15520, 'CFG-NEGATIVACAO', '{""Integradora"":1,""Endereco"":""127.0.0.1"",""Porta"":1,""Sistema"":0,""Empresas"":[{""Id"":15520}],""Operadores"":[15521]}', 1)")
+        api.Executar("INSERT INTO Pessoas (Cod_pes, Nome_pes, Tipo_pes, Cpf_pes) VALUES (15520, 'Titular 15520', 0, '86288366757')")
+
+        Dim texto = api.Postar("IntegracaoSPC/EnviarRemessaSPC", "{""acao"":""I"",""usuario_logado"":""API"",""listaparcelastitular_selecionadas"":[" &
+            "{""Empresa"":15520,""Obra"":""S1552"",""NumVen"":15520,""TipoPar"":""P"",""numParc"":1,""NumParcGer"":1,""ValParc"":1000,""CodPes"":15520,""DataVenc"":""2024-01-10""}]}")
+
+        Assert.Contains("data de nascimento, endereço", JObject.Parse(texto).Value(Of String)("Mensagem"))
+    End Sub
+
     Private Function Linhas(rota As String, json As String) As IEnumerable(Of JToken)
         Return CType(JArray.Parse(api.Postar("IntegracaoSPC/" & rota, json))(0), JObject).Properties().First().Value.Skip(1)
     End Function
