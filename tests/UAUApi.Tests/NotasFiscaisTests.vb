@@ -72,4 +72,16 @@ Public Class NotasFiscaisTests
             Assert.Equal(xml, leitor.ReadToEnd())
         End Using
     End Sub
+
+    ''' <summary>
+    ''' An XML of a type other than 0, 1 or 2 is refused with the types as the route reads them: 0 NF-e, 1 CT-e, 2 NFS-e.
+    ''' </summary>
+    <Fact>
+    Public Sub TipoDeXmlInvalidoRecusadoComOsTiposComoARotaOsLe()
+        Dim resposta = api.Cliente.PostAsync("api/v1/NotasFiscais/SalvarArquivoXMLnotafiscalEntrada",
+            New StringContent("[{""TipoXML"":3,""ArquivoXML"":""<x/>""}]", Encoding.UTF8, "application/json")).Result
+
+        Assert.Equal(HttpStatusCode.BadRequest, resposta.StatusCode)
+        Assert.Contains("O tipo XML deve ser 0 - NFe, 1 - CTe, 2 - NFSe.", resposta.Content.ReadAsStringAsync().Result)
+    End Sub
 End Class

@@ -23,7 +23,7 @@ Namespace UAUApi.Models.NotasFiscais
             ' StopOnFirstFailure stops a null value before Must runs; only 0, 1 and 2 pass.
             RuleFor(Function(x) x.TipoXML).Cascade(CascadeMode.StopOnFirstFailure) _
                 .NotNull().WithMessage("O campo TipoXML é obrigatório.") _
-                .Must(Function(t) t >= 0 AndAlso t <= 2).WithMessage("O tipo XML deve ser 0 - NFe, 1 - NFSe, 2 - CTe.")
+                .Must(Function(t) t >= 0 AndAlso t <= 2).WithMessage("O tipo XML deve ser 0 - NFe, 1 - CTe, 2 - NFSe.")
 
         End Sub
 
