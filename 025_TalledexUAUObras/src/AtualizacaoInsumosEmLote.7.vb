@@ -354,10 +354,11 @@ Partial Public Class AtualizacaoInsumosEmLote
         Dim SqlUpdt As String = ""
 
         If alterouUnidade Then
+            Dim unidadePadrao As InsumosGeral = gerInsumosGeral.ConsultarInsumosGeralUnidadePadraoPorChaves(info.Cod_ins)
             SqlUpdt = SqlUpdt & "Unid_cins = " &
-                                   If(info.IsColumnNull(info.ColumnNames.Unid_ins),
+                                   If(unidadePadrao.IsColumnNull(InsumosGeral.ColumnNames.Unid_ins),
                                    "NULL",
-                                   "'" & info.Unid_ins.Replace("'", "''") & "'")
+                                   "'" & unidadePadrao.Unid_ins.Replace("'", "''") & "'")
 
         End If
 

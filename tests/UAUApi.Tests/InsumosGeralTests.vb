@@ -238,4 +238,23 @@ Public Class InsumosGeralTests
         Assert.Contains("Insumo do grupo 1 - Mão de obra não pode ter o tipo de controle 2 - Verba.", resposta.Content.ReadAsStringAsync().Result)
         Assert.Equal(1, CInt(api.Executar("SELECT G1G2_ins FROM InsumosGeral WHERE Cod_ins = 'I14504'")))
     End Sub
+
+    ''' <summary>
+    ''' A supply whose default unit is moved to another of its units, with a new price, passes both to the compositions that
+    ''' hold it: the composition's item takes the new default unit along with the new price.
+    ''' </summary>
+    <Fact>
+    Public Sub NovaUnidadePadraoEPrecoPassamAsComposicoes()
+        api.Permitir("OBINSGER")
+        api.Executar("INSERT INTO ConfigGerais (Item_cfg, Configuracao_cfg, Valor_cfg) SELECT 'ConfGeral', 'WPreUnitCasasDec', '4' WHERE NOT EXISTS (SELECT 1 FROM ConfigGerais WHERE Item_cfg = 'ConfGeral' AND Configuracao_cfg = 'WPreUnitCasasDec')")
+        api.Executar("INSERT INTO Unidade (Cod_Un, Descricao_Un, AtInat_Un) VALUES ('W1451', 'Saco 14510', 0), ('W1452', 'Quilo 14510', 0)")
+        api.Executar("INSERT INTO InsumosGeral (Cod_ins, Descr_ins, Unid_ins, Preco_ins, AtInat_ins) VALUES ('I14510', 'Cimento 14510', 'W1451', 10, 0)")
+        api.Executar("INSERT INTO UnidInsumoGeral (CodIns_UnIns, CodUn_UnIns, Padrao_UnIns, AtInat_UnIns, UsrCad_UnIns, DataCad_UnIns) VALUES ('I14510', 'W1451', 1, 0, 'ANA', '2024-01-01'), ('I14510', 'W1452', 0, 0, 'ANA', '2024-01-01')")
+        api.Executar("INSERT INTO Composicoes (Cod_comp, Descr_comp, Unid_comp, Custo_comp, Status_comp) VALUES ('C14510', 'Reboco 14510', 'M2', 'D', 0)")
+        api.Executar("INSERT INTO CompInsGeral (Comp_cins, Ins_cins, Coef_cins, Preco_cins, Unid_cins) VALUES ('C14510', 'I14510', 2, 10, 'W1451')")
+
+        api.Postar("InsumosGeral/AtualizarInsumosGeral", "{""listaInsumosAtualizar"":[{""codigo"":""I14510"",""preco"":""0.5"",""unidadesInsumo"":[{""unidade"":""W1452"",""unidadePadrao"":1,""unidadeAtiva"":0}]}]}")
+
+        Assert.Equal("W1452 0.5", api.Executar("SELECT Unid_cins + ' ' + CAST(CAST(Preco_cins AS FLOAT) AS VARCHAR) FROM CompInsGeral WHERE Comp_cins = 'C14510'"))
+    End Sub
 End Class
