@@ -257,4 +257,20 @@ Public Class InsumosGeralTests
 
         Assert.Equal("W1452 0.5", api.Executar("SELECT Unid_cins + ' ' + CAST(CAST(Preco_cins AS FLOAT) AS VARCHAR) FROM CompInsGeral WHERE Comp_cins = 'C14510'"))
     End Sub
+
+    ''' <summary>
+    ''' A supply sent in a batch with its description alone keeps its quotation date, purchase frequency and way of paying:
+    ''' a field not sent is left as stored.
+    ''' </summary>
+    <Fact>
+    Public Sub DataDeCotacaoFrequenciaEComoPagarMantidosAoAlterarSoADescricao()
+        api.Permitir("OBINSGER")
+        api.Executar("INSERT INTO ConfigGerais (Item_cfg, Configuracao_cfg, Valor_cfg) SELECT 'ConfGeral', 'WPreUnitCasasDec', '4' WHERE NOT EXISTS (SELECT 1 FROM ConfigGerais WHERE Item_cfg = 'ConfGeral' AND Configuracao_cfg = 'WPreUnitCasasDec')")
+        api.Executar("INSERT INTO InsumosGeral (Cod_ins, Descr_ins, AtInat_ins, Dtcot_ins, Tcompra_ins, Tvenc_ins) VALUES ('I14520', 'Areia 14520', 0, '2024-03-01', 'M', 'AV')")
+
+        api.Postar("InsumosGeral/AtualizarInsumosGeral", "{""listaInsumosAtualizar"":[{""codigo"":""I14520"",""descricao"":""Areia media 14520""}]}")
+
+        Assert.Equal("Areia media 14520", api.Executar("SELECT Descr_ins FROM InsumosGeral WHERE Cod_ins = 'I14520'"))
+        Assert.Equal("2024-03-01 M AV", api.Executar("SELECT ISNULL(CONVERT(VARCHAR(10), Dtcot_ins, 120), '') + ' ' + ISNULL(Tcompra_ins, '') + ' ' + ISNULL(Tvenc_ins, '') FROM InsumosGeral WHERE Cod_ins = 'I14520'"))
+    End Sub
 End Class

@@ -60,11 +60,9 @@ Namespace InsumosGeral
                     _InsumosGeralModelo.SetValueColumn("controle", InsumosGeralAtualizar.controle, VerificaSeValorFoiInformado(InsumosGeralAtualizar.controle))
                     _InsumosGeralModelo.SetValueColumn("controlaEstoque", InsumosGeralAtualizar.controlaEstoque, VerificaSeValorFoiInformado(InsumosGeralAtualizar.controlaEstoque))
                     _InsumosGeralModelo.SetValueColumn("pagamentoSobre", InsumosGeralAtualizar.pagamentoSobre, VerificaSeValorFoiInformado(InsumosGeralAtualizar.pagamentoSobre))
-                    ' These three are passed True whether or not the client sent them, unlike
-                    ' their neighbours, whose flag is computed.
-                    _InsumosGeralModelo.SetValueColumn("dataCotacao", InsumosGeralAtualizar.dataCotacao, True)
-                    _InsumosGeralModelo.SetValueColumn("frequenciaCompra", InsumosGeralAtualizar.frequenciaCompra, True)
-                    _InsumosGeralModelo.SetValueColumn("comoPagar", InsumosGeralAtualizar.comoPagar, True)
+                    _InsumosGeralModelo.SetValueColumn("dataCotacao", InsumosGeralAtualizar.dataCotacao, VerificaSeValorFoiInformado(InsumosGeralAtualizar.dataCotacao))
+                    _InsumosGeralModelo.SetValueColumn("frequenciaCompra", InsumosGeralAtualizar.frequenciaCompra, VerificaSeValorFoiInformado(InsumosGeralAtualizar.frequenciaCompra, False))
+                    _InsumosGeralModelo.SetValueColumn("comoPagar", InsumosGeralAtualizar.comoPagar, VerificaSeValorFoiInformado(InsumosGeralAtualizar.comoPagar, False))
                     _InsumosGeralModelo.SetValueColumn("calcEncargo", InsumosGeralAtualizar.calcEncargo, VerificaSeValorFoiInformado(InsumosGeralAtualizar.calcEncargo, False), CByte(0))
                     _InsumosGeralModelo.SetValueColumn("controlaFVM", InsumosGeralAtualizar.controlaFVM, VerificaSeValorFoiInformado(InsumosGeralAtualizar.controlaFVM))
 
