@@ -799,31 +799,22 @@ Public Class PessoasTests
     End Sub
 
     ''' <summary>
-    ''' People found by a condition come back once each, a natural person with its individual data and a company with its own, each with
-    ''' all its addresses.
+    ''' People found by a condition come back once each, a natural person with its individual data and its own income and a company with
+    ''' its own, each with all its addresses.
     ''' </summary>
     <Fact>
     Public Sub PessoasPorCondicaoUmaVezCadaComTodosOsEnderecos()
-        api.Executar("INSERT INTO Pessoas (Cod_pes, Nome_pes, Tipo_pes, Cpf_pes) VALUES (29210, 'Vera Campos', 0, '52998224725'), (29211, 'Campos Obras Ltda', 1, '11222333000181')")
-        api.Executar("INSERT INTO PesFis (Cod_pf, Sexo_pf) VALUES (29210, 1)")
+        api.Executar("INSERT INTO Pessoas (Cod_pes, Nome_pes, Tipo_pes, Cpf_pes) VALUES (29210, 'Vera Campos', 0, '52998224725'), (29211, 'Campos Obras Ltda', 1, '11222333000181'), (29212, 'Otavio Campos', 0, NULL)")
+        api.Executar("INSERT INTO PesFis (Cod_pf, Sexo_pf) VALUES (29210, 1), (29212, 0)")
         api.Executar("INSERT INTO PesEndereco (CodPes_pend, Tipo_pend, Endereco_pend, Cidade_pend, UF_pend) VALUES (29210, 0, 'Rua 29210', 'Goiania', 'GO'), " &
-                     "(29210, 1, 'Avenida 29210', 'Anapolis', 'GO'), (29211, 0, 'Rua 29211', 'Goiania', 'GO')")
-        Dim pessoas = JArray.Parse(api.Postar("Pessoas/ConsultarPessoasPorCondicao", "{""condicaoConsultarPessoa"":""cod_pes IN (29210, 29211)""}"))
-        Assert.Equal({"29210 Vera Campos 1 0: Rua 29210|Avenida 29210", "29211 Campos Obras Ltda 0 1: Rua 29211"},
+                     "(29210, 1, 'Avenida 29210', 'Anapolis', 'GO'), (29211, 0, 'Rua 29211', 'Goiania', 'GO'), (29212, 0, 'Rua 29212', 'Goiania', 'GO')")
+        api.Executar("INSERT INTO SalarioFunc (CodPes_SalF, Num_SalF, NumCapRH_SalF, Renda_SalF, Moeda_SalF) VALUES (29210, 1, NULL, 2100, 'R$'), (29212, 1, NULL, 5300, 'US$')")
+        Dim pessoas = JArray.Parse(api.Postar("Pessoas/ConsultarPessoasPorCondicao", "{""condicaoConsultarPessoa"":""cod_pes IN (29210, 29211, 29212)""}"))
+        Assert.Equal({"29210 Vera Campos 1 0: Rua 29210|Avenida 29210", "29211 Campos Obras Ltda 0 1: Rua 29211", "29212 Otavio Campos 1 0: Rua 29212"},
                      pessoas.Select(Function(p) $"{p("CodigoPessoa")} {p("NomePessoa")} {p("ListaDadosPessoFisica").Count()} {p("ListaDadosPessoaJuridica").Count()}: " &
                                                 String.Join("|", p("ListaDadosPessoaEndereco").Select(Function(e) CStr(e("EnderecoPessoa"))))))
-    End Sub
-
-    ''' <summary>People found by a condition come back each with its own income, not all with the income of the first one who has one.</summary>
-    <Fact>
-    Public Sub PessoasPorCondicaoCadaUmaComSuaRenda()
-        api.Executar("INSERT INTO Pessoas (Cod_pes, Nome_pes, Tipo_pes) VALUES (16310, 'Irene Prado', 0), (16311, 'Otavio Prado', 0)")
-        api.Executar("INSERT INTO PesFis (Cod_pf, Sexo_pf) VALUES (16310, 1), (16311, 0)")
-        api.Executar("INSERT INTO SalarioFunc (CodPes_SalF, Num_SalF, NumCapRH_SalF, Renda_SalF, Moeda_SalF) VALUES (16310, 1, NULL, 2100, 'R$'), (16311, 1, NULL, 5300, 'US$')")
-
-        Dim pessoas = JArray.Parse(api.Postar("Pessoas/ConsultarPessoasPorCondicao", "{""condicaoConsultarPessoa"":""cod_pes IN (16310, 16311)""}"))
-        Assert.Equal({"16310 2100 R$", "16311 5300 US$"},
-                     pessoas.Select(Function(p) $"{p("CodigoPessoa")} {CDec(p("ListaDadosPessoFisica")(0)("Renda")).ToString(Globalization.CultureInfo.InvariantCulture)} {p("ListaDadosPessoFisica")(0)("Moeda")}"))
+        Assert.Equal({"29210 2100 R$", "29212 5300 US$"},
+                     pessoas.Where(Function(p) p("ListaDadosPessoFisica").Any()).Select(Function(p) $"{p("CodigoPessoa")} {CDec(p("ListaDadosPessoFisica")(0)("Renda")).ToString(Globalization.CultureInfo.InvariantCulture)} {p("ListaDadosPessoFisica")(0)("Moeda")}"))
     End Sub
 
     ''' <summary>A person read by key comes back with its income, and the LGPD audit logs the read (0) in the API's people context.</summary>
