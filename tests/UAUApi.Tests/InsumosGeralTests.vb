@@ -208,18 +208,22 @@ Public Class InsumosGeralTests
         Assert.Equal("C23940 I23941|C23941 I23941", api.Executar("SELECT MIN(Comp_cins + ' ' + Ins_cins) + '|' + MAX(Comp_cins + ' ' + Ins_cins) FROM CompInsGeral WHERE Comp_cins IN ('C23940', 'C23941')"))
     End Sub
 
-    ''' <summary>A supply with quality (SGQ) data sent with its description alone keeps its quality data.</summary>
+    ''' <summary>
+    ''' A supply with quality (SGQ) data sent with its description alone keeps its quality data, and its quotation date, purchase
+    ''' frequency and way of paying: a field not sent is left as stored.
+    ''' </summary>
     <Fact>
     Public Sub DadosSGQMantidosAoAlterarSoADescricao()
         api.Permitir("OBINSGER")
         api.Executar("INSERT INTO ConfigGerais (Item_cfg, Configuracao_cfg, Valor_cfg) SELECT 'ConfGeral', 'WPreUnitCasasDec', '4' WHERE NOT EXISTS (SELECT 1 FROM ConfigGerais WHERE Item_cfg = 'ConfGeral' AND Configuracao_cfg = 'WPreUnitCasasDec')")
-        api.Executar("INSERT INTO InsumosGeral (Cod_ins, Descr_ins, AtInat_ins) VALUES ('I13560', 'Manta 13560', 0)")
+        api.Executar("INSERT INTO InsumosGeral (Cod_ins, Descr_ins, AtInat_ins, Dtcot_ins, Tcompra_ins, Tvenc_ins) VALUES ('I13560', 'Manta 13560', 0, '2024-03-01', 'M', 'AV')")
         api.Executar("INSERT INTO insumossgq (CodInsumo_ins, Especi_ins, Crite_ins, Verifi_ins, Controlar_ins) VALUES ('I13560', 'Norma 13560', 'Criterio 13560', 1, 1)")
 
         api.Postar("InsumosGeral/AtualizarInsumosGeral", "{""listaInsumosAtualizar"":[{""codigo"":""I13560"",""descricao"":""Manta asfaltica 13560""}]}")
 
         Assert.Equal("Manta asfaltica 13560", api.Executar("SELECT Descr_ins FROM InsumosGeral WHERE Cod_ins = 'I13560'"))
         Assert.Equal("Norma 13560 Criterio 13560 1", api.Executar("SELECT ISNULL(Especi_ins, '') + ' ' + ISNULL(Crite_ins, '') + ' ' + CAST(Verifi_ins AS VARCHAR) FROM insumossgq WHERE CodInsumo_ins = 'I13560'"))
+        Assert.Equal("2024-03-01 M AV", api.Executar("SELECT ISNULL(CONVERT(VARCHAR(10), Dtcot_ins, 120), '') + ' ' + ISNULL(Tcompra_ins, '') + ' ' + ISNULL(Tvenc_ins, '') FROM InsumosGeral WHERE Cod_ins = 'I13560'"))
     End Sub
 
     ''' <summary>
@@ -256,21 +260,5 @@ Public Class InsumosGeralTests
         api.Postar("InsumosGeral/AtualizarInsumosGeral", "{""listaInsumosAtualizar"":[{""codigo"":""I14510"",""preco"":""0.5"",""unidadesInsumo"":[{""unidade"":""W1452"",""unidadePadrao"":1,""unidadeAtiva"":0}]}]}")
 
         Assert.Equal("W1452 0.5", api.Executar("SELECT Unid_cins + ' ' + CAST(CAST(Preco_cins AS FLOAT) AS VARCHAR) FROM CompInsGeral WHERE Comp_cins = 'C14510'"))
-    End Sub
-
-    ''' <summary>
-    ''' A supply sent in a batch with its description alone keeps its quotation date, purchase frequency and way of paying:
-    ''' a field not sent is left as stored.
-    ''' </summary>
-    <Fact>
-    Public Sub DataDeCotacaoFrequenciaEComoPagarMantidosAoAlterarSoADescricao()
-        api.Permitir("OBINSGER")
-        api.Executar("INSERT INTO ConfigGerais (Item_cfg, Configuracao_cfg, Valor_cfg) SELECT 'ConfGeral', 'WPreUnitCasasDec', '4' WHERE NOT EXISTS (SELECT 1 FROM ConfigGerais WHERE Item_cfg = 'ConfGeral' AND Configuracao_cfg = 'WPreUnitCasasDec')")
-        api.Executar("INSERT INTO InsumosGeral (Cod_ins, Descr_ins, AtInat_ins, Dtcot_ins, Tcompra_ins, Tvenc_ins) VALUES ('I14520', 'Areia 14520', 0, '2024-03-01', 'M', 'AV')")
-
-        api.Postar("InsumosGeral/AtualizarInsumosGeral", "{""listaInsumosAtualizar"":[{""codigo"":""I14520"",""descricao"":""Areia media 14520""}]}")
-
-        Assert.Equal("Areia media 14520", api.Executar("SELECT Descr_ins FROM InsumosGeral WHERE Cod_ins = 'I14520'"))
-        Assert.Equal("2024-03-01 M AV", api.Executar("SELECT ISNULL(CONVERT(VARCHAR(10), Dtcot_ins, 120), '') + ' ' + ISNULL(Tcompra_ins, '') + ' ' + ISNULL(Tvenc_ins, '') FROM InsumosGeral WHERE Cod_ins = 'I14520'"))
     End Sub
 End Class
