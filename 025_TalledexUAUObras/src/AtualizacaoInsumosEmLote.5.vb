@@ -122,7 +122,7 @@ Partial Public Class AtualizacaoInsumosEmLote
                 _mensagensValidacao.AppendLine(_resultado.Mensagem)
             End If
 
-            If ExisteAlteracaoComposicao() Then
+            If ExisteAlteracaoComposicao(listInsumosGeralModelo) Then
                 _resultado = ValidarPermissaoComposicao(usuario)
                 If Not _resultado.Sucesso Then
                     _mensagensValidacao.AppendLine("As alterações dos insumos nas composições não puderam ser realizadas, verifique o motivo abaixo:")

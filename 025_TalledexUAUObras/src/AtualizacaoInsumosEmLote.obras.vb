@@ -8,7 +8,7 @@ Partial Public Class AtualizacaoInsumosEmLote
     ''' <summary>
     ''' True when a material of the batch is marked to take another's place in the compositions.
     ''' </summary>
-    Private Function ExisteAlteracaoComposicao() As Boolean
+    Private Function ExisteAlteracaoComposicao(listInsumosGeralModelo As List(Of InsumosGeralModelo)) As Boolean
         Return listInsumosGeralModelo.Exists(Function(x) x.Alterar("codigoInsumoSubstituirNasComposicoes"))
     End Function
 

@@ -181,6 +181,7 @@ Public Class InsumosGeralTests
     <Fact>
     Public Sub InsumoSubstituidoNaComposicaoInformadaEmMinusculas()
         api.Permitir("OBINSGER")
+        api.Permitir("OBCOMGER")
         api.Executar("INSERT INTO ConfigGerais (Item_cfg, Configuracao_cfg, Valor_cfg) SELECT 'ConfGeral', 'WPreUnitCasasDec', '4' WHERE NOT EXISTS (SELECT 1 FROM ConfigGerais WHERE Item_cfg = 'ConfGeral' AND Configuracao_cfg = 'WPreUnitCasasDec')")
         api.Executar("INSERT INTO InsumosGeral (Cod_ins, Descr_ins, Unid_ins, Preco_ins, AtInat_ins) VALUES ('I23930', 'Cal 23930', 'SC', 10, 0), ('I23931', 'Cal hidratada 23931', 'SC', 12, 0)")
         api.Executar("INSERT INTO Composicoes (Cod_comp, Descr_comp, Unid_comp, Custo_comp, Status_comp) VALUES ('C23930', 'Reboco 23930', 'M2', 'D', 0)")
@@ -198,6 +199,7 @@ Public Class InsumosGeralTests
     <Fact>
     Public Sub InsumoSubstituidoEmTodasAsComposicoesComAComposicaoEmBranco()
         api.Permitir("OBINSGER")
+        api.Permitir("OBCOMGER")
         api.Executar("INSERT INTO ConfigGerais (Item_cfg, Configuracao_cfg, Valor_cfg) SELECT 'ConfGeral', 'WPreUnitCasasDec', '4' WHERE NOT EXISTS (SELECT 1 FROM ConfigGerais WHERE Item_cfg = 'ConfGeral' AND Configuracao_cfg = 'WPreUnitCasasDec')")
         api.Executar("INSERT INTO InsumosGeral (Cod_ins, Descr_ins, Unid_ins, Preco_ins, AtInat_ins) VALUES ('I23940', 'Brita 23940', 'M3', 10, 0), ('I23941', 'Brita lavada 23941', 'M3', 12, 0)")
         api.Executar("INSERT INTO Composicoes (Cod_comp, Descr_comp, Unid_comp, Custo_comp, Status_comp) VALUES ('C23940', 'Concreto 23940', 'M3', 'D', 0), ('C23941', 'Contrapiso 23941', 'M2', 'D', 0)")
@@ -206,6 +208,30 @@ Public Class InsumosGeralTests
         api.Postar("InsumosGeral/AtualizarInsumosGeral", "{""listaInsumosAtualizar"":[{""codigo"":""I23940"",""codigoInsumoSubstituirNasComposicoes"":""I23941""," &
                    """ComposicoesSubstituir"":[{""codigoComposicao"":""""}]}]}")
         Assert.Equal("C23940 I23941|C23941 I23941", api.Executar("SELECT MIN(Comp_cins + ' ' + Ins_cins) + '|' + MAX(Comp_cins + ' ' + Ins_cins) FROM CompInsGeral WHERE Comp_cins IN ('C23940', 'C23941')"))
+    End Sub
+
+    ''' <summary>
+    ''' A supply's replacement in a composition, sent by a user who may change supplies (OBINSGER) but not compositions (OBCOMGER), is
+    ''' refused for want of that permission, and the composition keeps its item.
+    ''' </summary>
+    <Fact>
+    Public Sub InsumoNaoSubstituidoNaComposicaoSemPermissaoDeAlterarComposicoes()
+        api.Permitir("OBINSGER")
+        api.Permitir("OBCOMGER")
+        api.Executar("INSERT INTO ConfigGerais (Item_cfg, Configuracao_cfg, Valor_cfg) SELECT 'ConfGeral', 'WPreUnitCasasDec', '4' WHERE NOT EXISTS (SELECT 1 FROM ConfigGerais WHERE Item_cfg = 'ConfGeral' AND Configuracao_cfg = 'WPreUnitCasasDec')")
+        api.Executar("INSERT INTO InsumosGeral (Cod_ins, Descr_ins, Unid_ins, Preco_ins, AtInat_ins) VALUES ('I13400', 'Cal 13400', 'SC', 10, 0), ('I13401', 'Cal hidratada 13401', 'SC', 12, 0)")
+        api.Executar("INSERT INTO Composicoes (Cod_comp, Descr_comp, Unid_comp, Custo_comp, Status_comp) VALUES ('C13400', 'Reboco 13400', 'M2', 'D', 0)")
+        api.Executar("INSERT INTO CompInsGeral (Comp_cins, Ins_cins, Coef_cins, Preco_cins, Unid_cins) VALUES ('C13400', 'I13400', 2, 10, 'SC')")
+        api.Executar("UPDATE UsrProg SET Atrib_up = 2 WHERE User_up = '' AND Prog_up = 'OBCOMGER'")
+        Try
+            Dim resposta = api.Cliente.PostAsync("api/v1/InsumosGeral/AtualizarInsumosGeral", New StringContent("{""listaInsumosAtualizar"":[{""codigo"":""I13400"",""codigoInsumoSubstituirNasComposicoes"":""I13401""," &
+                """ComposicoesSubstituir"":[{""codigoComposicao"":""C13400""}]}]}", Text.Encoding.UTF8, "application/json")).Result
+
+            Assert.Contains("As alterações dos insumos nas composições não puderam ser realizadas", resposta.Content.ReadAsStringAsync().Result)
+            Assert.Equal("I13400", api.Executar("SELECT Ins_cins FROM CompInsGeral WHERE Comp_cins = 'C13400'"))
+        Finally
+            api.Executar("UPDATE UsrProg SET Atrib_up = 126 WHERE User_up = '' AND Prog_up = 'OBCOMGER'")
+        End Try
     End Sub
 
     ''' <summary>
