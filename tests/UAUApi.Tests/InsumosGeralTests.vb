@@ -156,6 +156,22 @@ Public Class InsumosGeralTests
     End Sub
 
     ''' <summary>
+    ''' A supply with no quality (SGQ) data yet given its specification is named by its code in the batch's event that logs the
+    ''' change, as every other change of the batch is.
+    ''' </summary>
+    <Fact>
+    Public Sub EspecificacaoSGQNovaRegistradaNoEventoComOCodigoDoInsumo()
+        api.Permitir("OBINSGER")
+        api.Executar("INSERT INTO ConfigGerais (Item_cfg, Configuracao_cfg, Valor_cfg) SELECT 'ConfGeral', 'WPreUnitCasasDec', '4' WHERE NOT EXISTS (SELECT 1 FROM ConfigGerais WHERE Item_cfg = 'ConfGeral' AND Configuracao_cfg = 'WPreUnitCasasDec')")
+        api.Executar("INSERT INTO InsumosGeral (Cod_ins, Descr_ins, AtInat_ins) VALUES ('I13410', 'Manta 13410', 0)")
+
+        api.Postar("InsumosGeral/AtualizarInsumosGeral", "{""listaInsumosAtualizar"":[{""codigo"":""I13410"",""especificacaoSGQ"":""Norma 13410""}]}")
+
+        Dim evento = CStr(api.Executar("SELECT Descricao_ev FROM Eventos WHERE Chave_ev = 'Insumo Geral Em Massa' AND Descricao_ev LIKE '%Norma 13410%'"))
+        Assert.Contains("Insumo: I13410 -", evento)
+    End Sub
+
+    ''' <summary>
     ''' A supply sent with its code in other letters than stored (i23920 for I23920) whose only unit, its current default, is sent
     ''' as no longer default is refused as any supply giving up its default unit with none in its place, and the unit stays default.
     ''' </summary>
