@@ -459,7 +459,7 @@ Partial Public Class AtualizacaoInsumosEmLote
                 ' groups may calculate charges. And evaluates both sides, but OrElse keeps CByte
                 ' away from a null group.
                 If (IsNothing(info.grupo) OrElse Not {1, 2}.Contains(CByte(info.grupo))) And Not info.Alterar("calcEncargo") Then
-                    info.SetValueColumn("calcEncargo", CByte(0))
+                    info.SetValueColumn("calcEncargo", CByte(0), True)
                 End If
             Else
                 If insumosGeral.RowCount > 0 AndAlso insumosGeral.GetColumn("Tipo_ins") & "" <> "" Then

@@ -286,6 +286,21 @@ Public Class InsumosGeralTests
     End Sub
 
     ''' <summary>
+    ''' A labour supply (group 1) that calculates charges, moved to group 3 (materials) with no word on the charges, stops
+    ''' calculating them: only groups 1 and 2 may, and a group outside them sets the charges to 0.
+    ''' </summary>
+    <Fact>
+    Public Sub InsumoQueDeixaAMaoDeObraDeixaDeCalcularEncargo()
+        api.Permitir("OBINSGER")
+        api.Executar("INSERT INTO ConfigGerais (Item_cfg, Configuracao_cfg, Valor_cfg) SELECT 'ConfGeral', 'WPreUnitCasasDec', '4' WHERE NOT EXISTS (SELECT 1 FROM ConfigGerais WHERE Item_cfg = 'ConfGeral' AND Configuracao_cfg = 'WPreUnitCasasDec')")
+        api.Executar("INSERT INTO InsumosGeral (Cod_ins, Descr_ins, AtInat_ins, Tipo_ins, Encargo_ins) VALUES ('I13420', 'Servente 13420', 0, 1, 1)")
+
+        api.Postar("InsumosGeral/AtualizarInsumosGeral", "{""listaInsumosAtualizar"":[{""codigo"":""I13420"",""grupo"":3}]}")
+
+        Assert.Equal("3 0", api.Executar("SELECT CAST(Tipo_ins AS VARCHAR) + ' ' + CAST(Encargo_ins AS VARCHAR) FROM InsumosGeral WHERE Cod_ins = 'I13420'"))
+    End Sub
+
+    ''' <summary>
     ''' A supply whose default unit is moved to another of its units, with a new price, passes both to the compositions that
     ''' hold it: the composition's item takes the new default unit along with the new price.
     ''' </summary>
