@@ -185,13 +185,12 @@ Partial Public Class GerPropostaVenda
                 End While
             End If
 
-            ' The clients are read before they are deleted. This old list, not oPropClientes, is
-            ' what the queue release after the commit uses to find prospects.
-            oPropCL = Me.ConsultarPropostaClientes(oPropVendaInfo.NumProp_pven)
             Me.ExcluirPropostaClientesPorNumProposta(oPropVendaInfo.NumProp_pven)
             If Not oPropClientes Is Nothing Then
                 oPropClientes.Save(False)
             End If
+            ' The clients as saved, which the queue release after the commit uses to find prospects.
+            oPropCL = Me.ConsultarPropostaClientes(oPropVendaInfo.NumProp_pven)
 
             Me.ExcluirPropostaPlanoIndexadorPorNumProposta(oPropVendaInfo.NumProp_pven, False)
             If Not oPropPlanoIdx Is Nothing Then oPropPlanoIdx.Save(False)
