@@ -1079,6 +1079,16 @@ Public Class ProspectTests
         Assert.Equal({29130, 29132}, lista.Select(Function(p) CInt(p("numeroProspect"))).Where(Function(n) n >= 29130 AndAlso n <= 29134).OrderBy(Function(n) n))
     End Sub
 
+    ''' <summary>An option of the list of all prospects other than 0 to 4 is refused naming that option, not a contract type.</summary>
+    <Fact>
+    Public Sub OpcaoInvalidaDeTodosOsProspectsRecusadaPelaOpcao()
+        Dim resposta = api.Cliente.PostAsync("api/v1/Prospect/ConsultarTodosProspects",
+            New StringContent("{""enumOpcaoTodos"":9}", Text.Encoding.UTF8, "application/json")).Result
+
+        Assert.Equal(Net.HttpStatusCode.BadRequest, resposta.StatusCode)
+        Assert.Contains("A opção de consulta dos prospects não é valida.", resposta.Content.ReadAsStringAsync().Result)
+    End Sub
+
     ''' <summary>
     ''' People found by phone, stored and asked with or without leading zeros: only those that are a prospect's person, or all when
     ''' the prospect check is off.

@@ -18,8 +18,8 @@ Public Class ConsultarTodosProspectsRequestValidation
 
     Public Sub New()
         RuleFor(Function(x) x.enumOpcaoTodos).Cascade(CascadeMode.Stop) _
-         .NotNull().WithMessage("O tipo de contrato não pode estar vazio.") _
-         .IsInEnum().WithMessage("O tipo de contrato não é valido.").Must(Function(tipo) tipo.GetType.IsEnum).WithMessage("O campo tipo de contrato deve ser numérico.")
+         .NotNull().WithMessage("A opção de consulta dos prospects não pode estar vazia.") _
+         .IsInEnum().WithMessage("A opção de consulta dos prospects não é valida.").Must(Function(tipo) tipo.GetType.IsEnum).WithMessage("O campo opção de consulta dos prospects deve ser numérico.")
 
         ' This rule is on the whole request because the list check depends on both the option and
         ' the code list.
