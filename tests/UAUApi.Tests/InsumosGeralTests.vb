@@ -143,7 +143,10 @@ Public Class InsumosGeralTests
         Assert.Equal("Tubo PVC 51041", api.Executar("SELECT Descr_ins FROM InsumosGeral WHERE Cod_ins = 'I51041'"))
     End Sub
 
-    ''' <summary>A supply with no quality (SGQ) data yet given its specification gets its quality row with it.</summary>
+    ''' <summary>
+    ''' A supply with no quality (SGQ) data yet given its specification gets its quality row with it, and the batch's event that
+    ''' logs the change names the supply by its code, as every other change of the batch is.
+    ''' </summary>
     <Fact>
     Public Sub EspecificacaoSGQDeInsumoSemDadosDeQualidade()
         api.Permitir("OBINSGER")
@@ -153,22 +156,7 @@ Public Class InsumosGeralTests
         api.Postar("InsumosGeral/AtualizarInsumosGeral", "{""listaInsumosAtualizar"":[{""codigo"":""I51051"",""especificacaoSGQ"":""Norma 51051""}]}")
 
         Assert.Equal("Norma 51051", api.Executar("SELECT Especi_ins FROM insumossgq WHERE CodInsumo_ins = 'I51051'"))
-    End Sub
-
-    ''' <summary>
-    ''' A supply with no quality (SGQ) data yet given its specification is named by its code in the batch's event that logs the
-    ''' change, as every other change of the batch is.
-    ''' </summary>
-    <Fact>
-    Public Sub EspecificacaoSGQNovaRegistradaNoEventoComOCodigoDoInsumo()
-        api.Permitir("OBINSGER")
-        api.Executar("INSERT INTO ConfigGerais (Item_cfg, Configuracao_cfg, Valor_cfg) SELECT 'ConfGeral', 'WPreUnitCasasDec', '4' WHERE NOT EXISTS (SELECT 1 FROM ConfigGerais WHERE Item_cfg = 'ConfGeral' AND Configuracao_cfg = 'WPreUnitCasasDec')")
-        api.Executar("INSERT INTO InsumosGeral (Cod_ins, Descr_ins, AtInat_ins) VALUES ('I13410', 'Manta 13410', 0)")
-
-        api.Postar("InsumosGeral/AtualizarInsumosGeral", "{""listaInsumosAtualizar"":[{""codigo"":""I13410"",""especificacaoSGQ"":""Norma 13410""}]}")
-
-        Dim evento = CStr(api.Executar("SELECT Descricao_ev FROM Eventos WHERE Chave_ev = 'Insumo Geral Em Massa' AND Descricao_ev LIKE '%Norma 13410%'"))
-        Assert.Contains("Insumo: I13410 -", evento)
+        Assert.Contains("Insumo: I51051 -", CStr(api.Executar("SELECT Descricao_ev FROM Eventos WHERE Chave_ev = 'Insumo Geral Em Massa' AND Descricao_ev LIKE '%Norma 51051%'")))
     End Sub
 
     ''' <summary>
