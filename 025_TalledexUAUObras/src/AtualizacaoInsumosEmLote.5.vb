@@ -257,6 +257,17 @@ Partial Public Class AtualizacaoInsumosEmLote
 
             Next
 
+            ' Insere os novos insumos: código marcado e ainda não cadastrado
+            For Each _insumoNovo As InsumosGeralModelo In _listagemHash.Values.Where(Function(x) x.validado AndAlso x.Alterar("codigo") AndAlso Not insumosExistentes.Contains(x.codigo))
+                Dim _infoNovo As InsumosGeralInfo = RetornarInfoInsumosGeral(_insumoNovo)
+                Dim _drNovo As DataRow = CriarDataTableInsumosGeralRow(_dtInserirInsumosGeral)
+                For Each _coluna As DataColumn In _dtInserirInsumosGeral.Columns
+                    If Not _infoNovo.IsColumnNull(_coluna.ColumnName) Then _drNovo(_coluna.ColumnName) = _infoNovo.GetValueColumn(_coluna.ColumnName)
+                Next
+                _dtInserirInsumosGeral.Rows.Add(_drNovo)
+                AtualizarInsumosSQG(RetornarInfoInsumosSGQ(_insumoNovo, New InsumosSGQInfo() With {.CodInsumo_ins = _infoNovo.Cod_ins}), _infoNovo.Cod_ins, 0)
+            Next
+
             ' This must run after the loop and before the queued commands and bulk inserts.
             FlushInsumosGeral()
 

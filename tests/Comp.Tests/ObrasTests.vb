@@ -251,4 +251,25 @@ Public Class ObrasTests
         Assert.False(resultado.Sucesso)
         Assert.Equal(0, CInt(_banco.Consultar("SELECT AtInat_ins FROM InsumosGeral WHERE Cod_ins = 'I26500'")))
     End Sub
+
+    ''' <summary>
+    ''' 025 AtualizacaoInsumosEmLote.GravarInsumosGeral (InsumosGeral/InserirInsumosGeral, for the signed-in user, which the API's
+    ''' tests can't give): a new supply, its code, description and user marked as the route marks them, is stored with them and
+    ''' the fields sent, and gets its quality row.
+    ''' </summary>
+    <Fact>
+    Public Sub InsumoNovoGravadoComCodigoDescricaoECamposEnviados()
+        _banco.Executar("INSERT INTO Usuarios (Login_usr, Nome_usr, Status_usr) VALUES ('U13430', 'Ana', 0);
+                         INSERT INTO UsrProg (User_up, Prog_up, Atrib_up) VALUES ('U13430', 'OBINSGER', 126);
+                         INSERT INTO ConfigGerais (Item_cfg, Configuracao_cfg, Valor_cfg) SELECT 'ConfGeral', 'WPreUnitCasasDec', '4' WHERE NOT EXISTS (SELECT 1 FROM ConfigGerais WHERE Item_cfg = 'ConfGeral' AND Configuracao_cfg = 'WPreUnitCasasDec')")
+        Dim insumo As New Talledex.UAU.Comp.InsumosGeralModelo
+        For Each campo In {("codigo", CObj("I13430")), ("descricao", "Cimento 13430"), ("usuario", "U13430"), ("preco", 25.5), ("status", CByte(0)), ("dataCadastro", Date.Today)}
+            insumo.SetValueColumn(campo.Item1, campo.Item2, True)
+        Next
+
+        Dim resultado = New Talledex.UAU.Obras.AtualizacaoInsumosEmLote().GravarInsumosGeral(insumo)
+
+        Assert.Equal("", resultado.Mensagem)
+        Assert.Equal("Cimento 13430 25.5 U13430 0 1", _banco.Consultar("SELECT Descr_ins + ' ' + CAST(CAST(Preco_ins AS FLOAT) AS VARCHAR(20)) + ' ' + QuemCad_ins + ' ' + CAST(AtInat_ins AS VARCHAR(3)) + ' ' + CAST((SELECT COUNT(*) FROM InsumosSGQ WHERE CodInsumo_ins = 'I13430') AS VARCHAR(3)) FROM InsumosGeral WHERE Cod_ins = 'I13430'"))
+    End Sub
 End Class

@@ -153,10 +153,10 @@ Namespace InsumosGeral
         Private Function RetornarModeloInsumosGeral(request As InsumosGeralRequest) As InsumosGeralModelo
             Try
                 Dim _InsumosGeralModelo = New InsumosGeralModelo
-                _InsumosGeralModelo.SetValueColumn("codigo", request.codigo)
-                _InsumosGeralModelo.SetValueColumn("descricao", request.descricao)
+                _InsumosGeralModelo.SetValueColumn("codigo", request.codigo, True)
+                _InsumosGeralModelo.SetValueColumn("descricao", request.descricao, True)
 
-                _InsumosGeralModelo.SetValueColumn("usuario", AutenticadorHandler.UsuarioAutenticado.ToUpper)
+                _InsumosGeralModelo.SetValueColumn("usuario", AutenticadorHandler.UsuarioAutenticado.ToUpper, True)
                 _InsumosGeralModelo.SetValueColumn("aplicacao", request.Aplicacao, VerificaSeValorFoiInformado(request.Aplicacao))
                 _InsumosGeralModelo.SetValueColumn("calcEncargo", request.calcEncargo, , CByte(0))
                 _InsumosGeralModelo.SetValueColumn("CAP", request.CAP, VerificaSeValorFoiInformado(request.CAP, False))
