@@ -455,6 +455,8 @@ Partial Public Class GerAcompExecContrato
 						End If
 					End If
 
+					' The follow-up's stored quantity, read before the change, is what its budget link put on the sheet.
+					repAcExecContrato = ConsultarAcompanhamentoContratoPorChave(acomp.Empresa_aec, acomp.Contrato_aec, acomp.Cod_aec)
 					' The record is updated in place and keeps its Cod_aec. Its planning links are
 					' then deleted so they can be rebuilt from the new values.
 					AlterarAcompanhamentoDeExecucaoDeContrato(acomp)
@@ -466,7 +468,7 @@ Partial Public Class GerAcompExecContrato
 					infoOrc = CType(ConsultarAcompExeOrcamentoPorChave(acomp.Empresa_aec, acomp.Contrato_aec, acomp.Cod_aec), AcompExeOrcamento).GetInfoData
 					' If the previous budget link carried a month, that month's measurement is
 					' removed before the link is deleted and recreated.
-					If Not infoOrc.IsColumnNull("MesPl_AcOrc") Then RemoverAcompanhamentoMesAlterado(acomp.Empresa_aec, obra, infoOrc.NumOrca_AcOrc, acomp.Serv_aec, infoOrc.Item_AcOrc, infoOrc.MesPl_AcOrc, acomp.QtdeAcomp_aec, acomp.Cod_aec)
+					If Not infoOrc.IsColumnNull("MesPl_AcOrc") Then RemoverAcompanhamentoMesAlterado(acomp.Empresa_aec, obra, infoOrc.NumOrca_AcOrc, acomp.Serv_aec, infoOrc.Item_AcOrc, infoOrc.MesPl_AcOrc, repAcExecContrato.Qtde_aec, acomp.Cod_aec)
 
 					ExcluirAcomExeOrcamentoPorChave(acomp.Empresa_aec, acomp.Contrato_aec, acomp.Cod_aec)
 					validadeAcomp = GravarAcompContratoComVinculoOrcamento(tpAcao, acomp, obra, usuarioLogado, casaDecContrato.Qtde)
