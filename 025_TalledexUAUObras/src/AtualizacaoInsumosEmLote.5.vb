@@ -257,7 +257,8 @@ Partial Public Class AtualizacaoInsumosEmLote
 
             Next
 
-            ' Insere os novos insumos: código marcado e ainda não cadastrado
+            ' A validated item whose code is marked and not registered is new. It gets a row for
+            ' the bulk insert and its SGQ row.
             For Each _insumoNovo As InsumosGeralModelo In _listagemHash.Values.Where(Function(x) x.validado AndAlso x.Alterar("codigo") AndAlso Not insumosExistentes.Contains(x.codigo))
                 Dim _infoNovo As InsumosGeralInfo = RetornarInfoInsumosGeral(_insumoNovo)
                 Dim _drNovo As DataRow = CriarDataTableInsumosGeralRow(_dtInserirInsumosGeral)
