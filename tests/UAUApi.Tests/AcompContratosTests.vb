@@ -401,8 +401,9 @@ Public Class AcompContratosTests
     End Sub
 
     ''' <summary>
-    ''' A follow-up changed under its code takes back what its budget link put on the budget's monthly service sheet, found
-    ''' under the link's own budget and item, before the link is deleted: the sheet keeps no quantity of a link that is gone.
+    ''' A follow-up changed under its code, here to a new quantity, takes back what its budget link put on the budget's monthly
+    ''' service sheet, its stored quantity, found under the link's own budget and item, before the link is deleted: the sheet
+    ''' keeps no quantity of a link that is gone.
     ''' </summary>
     <Fact>
     Public Sub AcompanhamentoAlteradoTiraDaPlanilhaDoOrcamentoOQueSeuVinculoPos()
@@ -417,38 +418,12 @@ Public Class AcompContratosTests
         api.Executar("INSERT INTO AcompExeOrcamento (Empresa_AcOrc, Contrato_AcOrc, CodAcomp_AcOrc, Item_AcOrc, Servico_AcOrc, MesPl_AcOrc, NumOrca_AcOrc, NumPas_AcOrc) VALUES (18401, 18401, 1, 'I184', 'S184', '2024-03-01', 18402, 1)")
         api.Executar("INSERT INTO PlanilhaAcServico (Empresa_pas, Obra_pas, NumOrca_pas, Serv_pas, Item_pas, Periodo_pas, Num_pas, Qtde_pas, DataCad_pas, UsrCad_pas) VALUES (18401, 'AC184', 18402, 'S184', 'I184', '2024-03-01', 1, 10, '2024-03-02', 'ROSA')")
 
-        Dim corpo = "{""acomp"":{""Cod_aec"":1,""CodGeral_aec"":1,""QtdeAcomp_aec"":10,""TipoTotalizacao_aec"":1,""Empresa_aec"":18401,""Contrato_aec"":18401,""Item_aec"":1,""Serv_aec"":""S184""," &
-            """Sequencia_aec"":"""",""CodItem_aec"":"""",""Porc_aec"":10,""DtInicio_aec"":""2024-03-04"",""DtFim_aec"":""2024-03-05"",""Status_aec"":0,""Obs_aec"":"""",""Etapa_aec"":""""}," &
+        Dim corpo = "{""acomp"":{""Cod_aec"":1,""CodGeral_aec"":1,""QtdeAcomp_aec"":4,""TipoTotalizacao_aec"":1,""Empresa_aec"":18401,""Contrato_aec"":18401,""Item_aec"":1,""Serv_aec"":""S184""," &
+            """Sequencia_aec"":"""",""CodItem_aec"":"""",""Porc_aec"":4,""DtInicio_aec"":""2024-03-04"",""DtFim_aec"":""2024-03-05"",""Status_aec"":0,""Obs_aec"":"""",""Etapa_aec"":""""}," &
             """casadec_contrato"":{""Qtde"":2,""Preco"":2,""Total"":2},""casadec_geral"":{""Qtde"":2,""Preco"":2,""Total"":2},""obra"":""AC184"",""empresa_ativa"":18401}"
         Dim resposta = JObject.Parse(api.Postar("AcompContratos/GravarAcompanhamento", corpo))
 
         Assert.True(resposta.Value(Of Boolean)("AcompValido"), resposta.ToString())
-        Assert.Equal("0 0", api.Executar("SELECT CAST((SELECT COUNT(*) FROM AcompExeOrcamento WHERE Empresa_AcOrc = 18401) AS VARCHAR) + ' ' + CAST((SELECT COUNT(*) FROM PlanilhaAcServico WHERE Empresa_pas = 18401) AS VARCHAR)"))
-    End Sub
-
-    ''' <summary>
-    ''' A follow-up changed to a new quantity takes back from the budget's monthly service sheet the quantity its budget link put
-    ''' there, the stored one, not the new one: the sheet keeps nothing of a link that is gone.
-    ''' </summary>
-    <Fact>
-    Public Sub AcompanhamentoComOutraQuantidadeTiraDaPlanilhaAQuantidadeQueSeuVinculoPos()
-        api.Permitir("OBACCONT")
-        api.Permitir("OBACSERV")
-        api.Executar("INSERT INTO Empresas (Codigo_emp, Desc_emp) VALUES (10401, 'Empresa 10401')")
-        api.Executar("INSERT INTO Obras (Empresa_obr, Cod_obr, Descr_obr) VALUES (10401, 'AC104', 'Torre 10401')")
-        api.Executar("INSERT INTO Contratos (Empresa_cont, Cod_cont, Obra_cont, DtInicio_cont, DtFim_cont, Situacao_cont, Status_cont) VALUES (10401, 10401, 'AC104', '2024-01-01', '2099-12-31', 0, 1)")
-        api.Executar("INSERT INTO ItensContrato (Empresa_itens, Contrato_itens, Item_itens, Serv_itens, Qtde_itens, Preco_itens) VALUES (10401, 10401, 1, 'S104', 100, 50)")
-        api.Executar("INSERT INTO AcompExecContrato (Empresa_aec, Contrato_aec, Cod_aec, Item_aec, Serv_aec, Qtde_aec, Porc_aec, Status_aec, DtInicio_aec, DtFim_aec, DtCriacao_aec, Usuario_aec, CodGeral_aec) VALUES " &
-            "(10401, 10401, 1, 1, 'S104', 10, 10, 0, '2024-03-01', '2024-03-02', '2024-03-02', 'ROSA', 1)")
-        api.Executar("INSERT INTO AcompExeOrcamento (Empresa_AcOrc, Contrato_AcOrc, CodAcomp_AcOrc, Item_AcOrc, Servico_AcOrc, MesPl_AcOrc, NumOrca_AcOrc, NumPas_AcOrc) VALUES (10401, 10401, 1, 'I104', 'S104', '2024-03-01', 10402, 1)")
-        api.Executar("INSERT INTO PlanilhaAcServico (Empresa_pas, Obra_pas, NumOrca_pas, Serv_pas, Item_pas, Periodo_pas, Num_pas, Qtde_pas, DataCad_pas, UsrCad_pas) VALUES (10401, 'AC104', 10402, 'S104', 'I104', '2024-03-01', 1, 10, '2024-03-02', 'ROSA')")
-
-        Dim corpo = "{""acomp"":{""Cod_aec"":1,""CodGeral_aec"":1,""QtdeAcomp_aec"":4,""TipoTotalizacao_aec"":1,""Empresa_aec"":10401,""Contrato_aec"":10401,""Item_aec"":1,""Serv_aec"":""S104""," &
-            """Sequencia_aec"":"""",""CodItem_aec"":"""",""Porc_aec"":4,""DtInicio_aec"":""2024-03-04"",""DtFim_aec"":""2024-03-05"",""Status_aec"":0,""Obs_aec"":"""",""Etapa_aec"":""""}," &
-            """casadec_contrato"":{""Qtde"":2,""Preco"":2,""Total"":2},""casadec_geral"":{""Qtde"":2,""Preco"":2,""Total"":2},""obra"":""AC104"",""empresa_ativa"":10401}"
-        Dim resposta = JObject.Parse(api.Postar("AcompContratos/GravarAcompanhamento", corpo))
-
-        Assert.True(resposta.Value(Of Boolean)("AcompValido"), resposta.ToString())
-        Assert.Equal("4 0 0", api.Executar("SELECT CAST((SELECT Qtde_aec FROM AcompExecContrato WHERE Empresa_aec = 10401) AS VARCHAR) + ' ' + CAST((SELECT COUNT(*) FROM AcompExeOrcamento WHERE Empresa_AcOrc = 10401) AS VARCHAR) + ' ' + CAST((SELECT COUNT(*) FROM PlanilhaAcServico WHERE Empresa_pas = 10401) AS VARCHAR)"))
+        Assert.Equal("4 0 0", api.Executar("SELECT CAST((SELECT Qtde_aec FROM AcompExecContrato WHERE Empresa_aec = 18401) AS VARCHAR) + ' ' + CAST((SELECT COUNT(*) FROM AcompExeOrcamento WHERE Empresa_AcOrc = 18401) AS VARCHAR) + ' ' + CAST((SELECT COUNT(*) FROM PlanilhaAcServico WHERE Empresa_pas = 18401) AS VARCHAR)"))
     End Sub
 End Class
