@@ -12,6 +12,7 @@ Partial Public Class GerPropostaVenda
         Dim oConfig As New GerConfiguracoesUAU
         Dim TermoReserva As Byte
         Dim oComissao As New GerComissao
+        Dim oReserva As New GerReserva
         Dim StrMsg As String = ""
 
         Dim oPropItensInfo As PropostaItensInfo
@@ -146,6 +147,8 @@ Partial Public Class GerPropostaVenda
                                                    GerVenda.EnumMensagemStatusUnidade.PropostaVenda)
 
                     End If
+                    'Alterando Status Reserva para Cancelada.
+                    oReserva.AlterarStatusReserva(GerReserva.EnumStatusReserva.Cancelado, oPropItensInfo.Empresa_pit, oPropItensInfo.Prod_pit, oPropItensInfo.NumPer_pit, "1,5", UsrLogin, Date.Now, "", #12:00:00 AM#)
 
                     ' When the proposal is confirmed, every other proposal on the same unit that
                     ' is still Ativa is cancelled, the cancelling user is recorded, and that
