@@ -967,9 +967,10 @@ Public Class GerPendencia
                 pendObs.DefaultView.MoveNext()
             Loop
 
-            ' The reactivation observation is saved after the copies, under the key it already
-            ' carries.
+            ' The reactivation observation is saved after the copies, under the new pendency's
+            ' number, as the copies are.
             If pendObsReat IsNot Nothing Then
+                pendObsReat.NumPen_pdo = pendInfo.Num_pen
                 GravarObservPend(pendObsReat)
             End If
 

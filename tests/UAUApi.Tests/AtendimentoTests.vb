@@ -547,4 +547,27 @@ Public Class AtendimentoTests
         Assert.Equal(0L, CLng(api.Executar("SELECT COUNT(*) FROM Pendencia WHERE QuemR_Pen = 'rt127b'")))
         Assert.Equal(1L, CLng(api.Executar("SELECT COUNT(*) FROM Pendencia WHERE QuemR_Pen = 'rt127c' AND NumDoc_pen = 'PESSOAS 12700'")))
     End Sub
+
+    ''' <summary>Resolving a workflow step's pendency reopens the next step's pendency when it was resolved before, and the note of the resolved one goes to the reopened pendency, also when reopening gives it a new number (its responsible has a later pendency launched the same second).</summary>
+    <Fact>
+    Public Sub PendenciaReabertaPeloWorkflowRecebeANotaDaResolvida()
+        api.Executar("INSERT INTO Usuarios (Login_usr, Nome_usr, RepresentaGrupo_usr, RepresentaDepartamento_usr) VALUES ('wf165a', 'Passo 16501', 0, 0), ('wf165b', 'Passo 16502', 0, 0)")
+        api.Executar("INSERT INTO UsrProg (User_up, Prog_up, Atrib_up) VALUES ('wf165a', 'GEPENDEN', 126)")
+        api.Executar("INSERT INTO Pendencia (QuemR_Pen, QdoL_pen, Num_pen, Desc_pen, QuemL_pen, DtPrev_pen, Status_pen, ComEmail_pen, NumDoc_pen, Empresa_pen) VALUES " &
+            "('wf165a', '2026-10-01 08:00:00', 1, 'IDENTIFICADOR: 16500', 'lanc165', '2026-10-03', 0, 0, '16500', 1), " &
+            "('wf165b', '2026-09-20 08:00:00', 1, 'IDENTIFICADOR: 16500 Orcar', 'lanc165', '2026-09-22', 1, 0, '16500', 1), " &
+            "('wf165b', '2026-09-20 08:00:00', 2, 'IDENTIFICADOR: 16500 Medir', 'lanc165', '2026-09-22', 0, 0, '16500', 1)")
+        api.Executar("INSERT INTO PassoWorkflowPend (NumVtwf_pwfp, NumPasso_pwfp, UsrResp_pwfp, Obs_pwfp, ComEmail_pwfp, TempoTermino_pwfp, Decisao_pwfp, QuemRPen_pwfp, QdoLPen_pwfp, NumPen_pwfp) VALUES " &
+            "(16500, 1, 'wf165a', 'Vistoriar', 0, 2, 0, 'wf165a', '2026-10-01 08:00:00', 1), (16500, 2, 'wf165b', 'Orcar', 0, 2, 0, 'wf165b', '2026-09-20 08:00:00', 1), (16500, 3, 'wf165b', 'Medir', 0, 2, 0, 'wf165b', '2026-09-20 08:00:00', 2)")
+        api.Executar("INSERT INTO PassoWorkflowSeqPend (NumVtwf_pwsp, NumPasso_pwsp, Num_pwsp, NumSeq_pwsp, Caminho_pwsp) VALUES (16500, 1, 1, NULL, 0), (16500, 2, 1, 1, NULL)")
+
+        api.Postar("Atendimento/GerenciaManutencaoPendencia", "{""pend_info"":{""quemr_pen"":""wf165a"",""qdol_pen"":""2026-10-01T08:00:00"",""num_pen"":1,""desc_pen"":""IDENTIFICADOR: 16500"",""queml_pen"":""lanc165""," &
+            """qdor_pen"":""2026-10-02T16:00:00"",""dtprev_pen"":""2026-10-03T00:00:00"",""status_pen"":1,""comemail_pen"":0,""numdoc_pen"":""16500"",""empresa_pen"":1}," &
+            """pendobs_info"":{""num_pdo"":1,""quemrpen_pdo"":""wf165a"",""qdolpen_pdo"":""2026-10-01T08:00:00"",""numpen_pdo"":1,""usrcad_pdo"":""wf165a"",""obs_pdo"":""Orcar de novo"",""datacad_pdo"":""2026-10-02T16:00:00"",""tipo_pdo"":0}," &
+            """pendpasso_info"":{""quemrpen_ppwpr"":""wf165a"",""qdolpen_ppwpr"":""2026-10-01T08:00:00"",""numpen_ppwpr"":1}}")
+
+        Dim num = api.Executar("SELECT NumPen_pwfp FROM PassoWorkflowPend WHERE NumVtwf_pwfp = 16500 AND NumPasso_pwfp = 2 AND QuemRPen_pwfp = 'wf165b'")
+        Assert.Equal(0L, CLng(api.Executar($"SELECT Status_pen FROM Pendencia WHERE QuemR_Pen = 'wf165b' AND Num_pen = {num} AND Desc_pen = 'IDENTIFICADOR: 16500 Orcar'")))
+        Assert.Equal("Orcar de novo", api.Executar($"SELECT Obs_pdo FROM PendenciaObs WHERE QuemRPen_pdo = 'wf165b' AND NumPen_pdo = {num} AND Tipo_pdo = 3"))
+    End Sub
 End Class
