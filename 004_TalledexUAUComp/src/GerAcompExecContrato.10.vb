@@ -90,7 +90,7 @@ Partial Public Class GerAcompExecContrato
             End If
 
             ' The closed-month check applies only to records at exactly 100 percent.
-            If acomp.Porc_aec = 100 Then
+            If If(rsAcomp.RowCount > 0, rsAcomp.Porc_aec, acomp.Porc_aec) = 100 Then
                 Dim dataMin As Date = Nothing
                 ' Nothing for a Date is DateTime.MinValue. A mesPl left at that default therefore
                 ' means no planning month was given, and the closure check is skipped.

@@ -426,4 +426,29 @@ Public Class AcompContratosTests
         Assert.True(resposta.Value(Of Boolean)("AcompValido"), resposta.ToString())
         Assert.Equal("4 0 0", api.Executar("SELECT CAST((SELECT Qtde_aec FROM AcompExecContrato WHERE Empresa_aec = 18401) AS VARCHAR) + ' ' + CAST((SELECT COUNT(*) FROM AcompExeOrcamento WHERE Empresa_AcOrc = 18401) AS VARCHAR) + ' ' + CAST((SELECT COUNT(*) FROM PlanilhaAcServico WHERE Empresa_pas = 18401) AS VARCHAR)"))
     End Sub
+
+    ''' <summary>
+    ''' A follow-up named by its keys alone (no follow-up sent) is deleted by the share it has stored: at 100% it stays once its
+    ''' planning month is closed, and goes in a month still open.
+    ''' </summary>
+    <Fact>
+    Public Sub AcompanhamentoCemPorCentoNaoExcluidoNoMesFechadoPelasChaves()
+        api.Permitir("OBACCONT")
+        api.Executar("INSERT INTO Empresas (Codigo_emp, Desc_emp) VALUES (13470, 'Empresa 13470')")
+        api.Executar("INSERT INTO Obras (Empresa_obr, Cod_obr, Descr_obr) VALUES (13470, 'AC135', 'Torre 13470')")
+        api.Executar("INSERT INTO Contratos (Empresa_cont, Cod_cont, Obra_cont, DtInicio_cont, DtFim_cont, Situacao_cont, Status_cont) VALUES (13470, 13470, 'AC135', '2024-01-01', '2099-12-31', 0, 1)")
+        api.Executar("INSERT INTO ItensContrato (Empresa_itens, Contrato_itens, Item_itens, Serv_itens, Qtde_itens, Preco_itens) VALUES (13470, 13470, 1, 'S135', 100, 50)")
+        api.Executar("INSERT INTO AcompExecContrato (Empresa_aec, Contrato_aec, Cod_aec, Item_aec, Serv_aec, Sequencia_aec, CodItem_aec, Qtde_aec, Porc_aec, Status_aec, DtInicio_aec, DtFim_aec, DtCriacao_aec, Usuario_aec, CodGeral_aec) VALUES " &
+            "(13470, 13470, 1, 1, 'S135', '', '', 50, 100, 1, '2024-03-01', '2024-03-02', '2024-03-02', 'ROSA', 1), (13470, 13470, 2, 1, 'S135', '', '', 50, 100, 1, '2024-04-01', '2024-04-02', '2024-04-02', 'ROSA', 2)")
+        api.Executar("INSERT INTO Volta (Empresa_vo, Obra_vo, Mes_vo) VALUES (13470, 'AC135', '2024-03-01')")
+
+        Dim excluir = Function(codigo As Integer, mes As String) JObject.Parse(api.Postar("AcompContratos/ExcluirAcompanhamento", "{""codigo_empresa"":13470,""contrato"":13470,""cod_aec"":" & codigo & "," &
+            """status_acomp"":1,""codMed_medicao"":0,""serv_acomp"":""S135"",""codigo_obra"":""AC135"",""mes_pl"":""" & mes & """}"))
+
+        Dim resposta = excluir(1, "2024-03-01")
+        Assert.False(resposta.Value(Of Boolean)("AcompValido"))
+        Assert.Equal("Não é possível eliminar o acompanhamento 1, pois o Mês Pl. '03/2024' já foi fechado.", resposta.Value(Of String)("MensValidacao"))
+        Assert.True(excluir(2, "2024-04-01").Value(Of Boolean)("AcompValido"))
+        Assert.Equal("1", CStr(api.Executar("SELECT CAST(Cod_aec AS VARCHAR(5)) FROM AcompExecContrato WHERE Empresa_aec = 13470")))
+    End Sub
 End Class
