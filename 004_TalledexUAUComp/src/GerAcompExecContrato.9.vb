@@ -228,6 +228,7 @@ Partial Public Class GerAcompExecContrato
 																	 empresaAtiva, usuarioLogado, oBoletim:=oBoletim)
 
 			If validadeAcomp.AcompValido Then
+				If Not IsNothing(oBoletim) Then oBoletim.PersistirDadosItensContratoVinculoAcomp()
 				transMgr.CommitTransaction()
 			Else
 				' a mensagem de inconsistência será exibida no form

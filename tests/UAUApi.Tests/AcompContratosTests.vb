@@ -451,4 +451,31 @@ Public Class AcompContratosTests
         Assert.True(excluir(2, "2024-04-01").Value(Of Boolean)("AcompValido"))
         Assert.Equal("1", CStr(api.Executar("SELECT CAST(Cod_aec AS VARCHAR(5)) FROM AcompExecContrato WHERE Empresa_aec = 13470")))
     End Sub
+
+    ''' <summary>
+    ''' A service follow-up changed under its code clears the material applications it had (ItensContratoVinculoAcomp), as the
+    ''' list save does with the bulletin the route builds for it: no application is left of the quantity it no longer has.
+    ''' </summary>
+    <Fact>
+    Public Sub AcompanhamentoDeServicoAlteradoLimpaOsMateriaisQueAplicava()
+        api.Permitir("OBACCONT")
+        api.Permitir("OBACSERV")
+        api.Executar("INSERT INTO Empresas (Codigo_emp, Desc_emp) VALUES (13500, 'Empresa 13500')")
+        api.Executar("INSERT INTO Obras (Empresa_obr, Cod_obr, Descr_obr) VALUES (13500, 'AC1350', 'Torre 13500')")
+        api.Executar("INSERT INTO Contratos (Empresa_cont, Cod_cont, Obra_cont, DtInicio_cont, DtFim_cont, Situacao_cont, Status_cont) VALUES (13500, 13500, 'AC1350', '2024-01-01', '2099-12-31', 0, 1)")
+        api.Executar("INSERT INTO ItensContrato (Empresa_itens, Contrato_itens, Item_itens, Serv_itens, Descr_itens, Qtde_itens, Preco_itens, TipoServMat_Itens) VALUES " &
+            "(13500, 13500, 1, 'S1350', 'Alvenaria', 100, 50, 0), (13500, 13500, 2, 'M1350', 'Bloco', 100, 5, 1)")
+        api.Executar("INSERT INTO ItensContratoVinculo (Num_icv, Empresa_icv, Contrato_icv, ItemMat_icv, ItemServ_icv) VALUES (13500, 13500, 13500, 2, 1)")
+        api.Executar("INSERT INTO AcompExecContrato (Empresa_aec, Contrato_aec, Cod_aec, Item_aec, Serv_aec, Sequencia_aec, CodItem_aec, Qtde_aec, Porc_aec, Status_aec, DtInicio_aec, DtFim_aec, DtCriacao_aec, Usuario_aec, CodGeral_aec) VALUES " &
+            "(13500, 13500, 1, 1, 'S1350', '', '', 10, 10, 0, '2024-03-01', '2024-03-02', '2024-03-02', 'ROSA', 1), (13500, 13500, 2, 2, 'M1350', '', '', 20, 100, 1, '2024-03-01', '2024-03-02', '2024-03-02', 'ROSA', 2)")
+        api.Executar("INSERT INTO ItensContratoVinculoAcomp (NumIcv_icva, Empresa_icva, Contrato_icva, CodAec_icva, QtdeAplic_icva, CodMatAec_icva) VALUES (13500, 13500, 13500, 1, 5, 2)")
+
+        Dim corpo = "{""acomp"":{""Cod_aec"":1,""CodGeral_aec"":1,""QtdeAcomp_aec"":4,""TipoTotalizacao_aec"":1,""Empresa_aec"":13500,""Contrato_aec"":13500,""Item_aec"":1,""Serv_aec"":""S1350""," &
+            """Sequencia_aec"":"""",""CodItem_aec"":"""",""Porc_aec"":4,""DtInicio_aec"":""2024-03-04"",""DtFim_aec"":""2024-03-05"",""Status_aec"":0,""Obs_aec"":"""",""Etapa_aec"":""""}," &
+            """casadec_contrato"":{""Qtde"":2,""Preco"":2,""Total"":2},""casadec_geral"":{""Qtde"":2,""Preco"":2,""Total"":2},""obra"":""AC1350"",""empresa_ativa"":13500}"
+        Dim resposta = JObject.Parse(api.Postar("AcompContratos/GravarAcompanhamento", corpo))
+
+        Assert.True(resposta.Value(Of Boolean)("AcompValido"), resposta.ToString())
+        Assert.Equal("4 0", api.Executar("SELECT CAST((SELECT Qtde_aec FROM AcompExecContrato WHERE Empresa_aec = 13500 AND Cod_aec = 1) AS VARCHAR) + ' ' + CAST((SELECT COUNT(*) FROM ItensContratoVinculoAcomp WHERE Empresa_icva = 13500) AS VARCHAR)"))
+    End Sub
 End Class
