@@ -704,6 +704,32 @@ Public Class ProspectTests
         Assert.Equal("32225731", CStr(api.Executar("SELECT Fone_ptl FROM ProspectTel WHERE NumProsp_ptl = 25731")))
     End Sub
 
+    ''' <summary>
+    ''' A stored prospect saved with a dependant and its linked person not to be updated (atualizarPessoas false) gets the
+    ''' dependant; the linked people's own dependants are left as they were.
+    ''' </summary>
+    <Fact>
+    Public Sub DependenteGravadoComOProspectSemAtualizarPessoasNaoAlteraOsDaPessoa()
+        api.Permitir("CRPROSPECT")
+        For Each comando In {
+            "INSERT INTO CanalComunicacao (Num_Ccm, Descr_Ccm, AtInat_Ccm) VALUES (11700, 'Site', 0)",
+            "INSERT INTO GrauParentesco (Num_Gpar, Descricao_Gpar) SELECT 3, 'Filho' WHERE NOT EXISTS (SELECT 1 FROM GrauParentesco WHERE Num_Gpar = 3)",
+            "INSERT INTO Pessoas (Cod_pes, Nome_pes, Tipo_pes) VALUES (11700, 'Vera Lins', 0), (11701, 'Davi Lins', 0)",
+            "INSERT INTO Prospect (Num_ppt, Nome_ppt, Tipo_ppt, DataCad_ppt, UsrCad_ppt, NumCcm_ppt, CodPes_ppt, CPF_ppt) VALUES " &
+                "(11700, 'Vera Lins', 0, '2024-05-02', 'ANA', 11700, 11700, '11700117050'), (11701, 'Davi Lins', 0, '2024-05-02', 'ANA', 11700, 11701, NULL)"}
+            api.Executar(comando)
+        Next
+
+        Assert.Equal("11700", api.Postar("Prospect/GravarProspect", JsonConvert.SerializeObject(New With {.atualizarPessoas = False,
+            .prospect = New With {.numeroProspect = 11700, .nomeProspect = "Vera Lins", .naturezaJuridica = 0, .cpfCnpj = "11700117050", .canalComunicacao = 11700,
+                .numeroCliente = 11700, .dataCadastro = "2024-05-02", .usuarioCadastro = "ANA"},
+            .prospectTelefones = {New With {.ddd = "62", .telefone = "32221170", .tipoTelefone = 0, .principal = True}},
+            .prospectDependente = {New With {.numProspect = 11700, .numDependente = 11701, .codGrauParentesco = 3, .usuarioCadastrou = "ANA"}}})))
+
+        Assert.Equal(1, CInt(api.Executar("SELECT COUNT(*) FROM ProspectDependente WHERE NumPpt_Pdep = 11700 AND NumPptDep_Pdep = 11701")))
+        Assert.Equal(0, CInt(api.Executar("SELECT COUNT(*) FROM Dependente WHERE CodFunc_Dep IN (11700, 11701)")))
+    End Sub
+
     ''' <summary>A prospect saved with its linked person updated (atualizarPessoas) comments on the person the address it had before and the one it takes.</summary>
     <Fact>
     Public Sub EnderecoDaPessoaAtualizadoPeloProspectComentaOAnterior()

@@ -303,7 +303,7 @@ Partial Public Class ProspectController
                         End If
                     Next
                 End If
-                retornoDependentes = PreencherDadosDeDependentes(listaDependentes)
+                retornoDependentes = PreencherDadosDeDependentes(listaDependentes, request.atualizarPessoas)
             End If
 
             If String.IsNullOrEmpty(request.mensagemRetorno) Then

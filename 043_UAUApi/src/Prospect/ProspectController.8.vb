@@ -141,7 +141,7 @@ Namespace Prospect
             Return strErroValidacao
         End Function
 
-        Private Function PreencherDadosDeDependentes(request As List(Of ProspectDependenteInfo)) As String
+        Private Function PreencherDadosDeDependentes(request As List(Of ProspectDependenteInfo), atualizarPessoas As Boolean) As String
             Dim msgRetorno As String = String.Empty
             Dim msgErroRetorno As String = String.Empty
             Try
@@ -165,7 +165,7 @@ Namespace Prospect
                             ' Items whose kinship code is not found are skipped without adding any
                             ' message.
                             If String.IsNullOrEmpty(grauDependecenInfo.Nome) = False Then
-                                objComp.GravarDependenteProspect(itemRequest, True, usuario)
+                                objComp.GravarDependenteProspect(itemRequest, atualizarPessoas, usuario)
                                 msgRetorno = msgRetorno & ""
                             End If
                         Else
