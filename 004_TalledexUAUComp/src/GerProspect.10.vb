@@ -143,7 +143,7 @@ Partial Public Class GerProspect
 
                 ' Compares the stored CPF/CNPJ with the incoming one. String.Equals is ordinal, so
                 ' any textual difference, including punctuation or spacing, counts as a change.
-                If tProspect.CPF_ppt.Equals(prospectInfo.CPF_ppt) = False Then
+                If String.Equals(tProspect.CPF_ppt, prospectInfo.CPF_ppt) = False Then
 
                     Dim msgAux As String = String.Empty
 

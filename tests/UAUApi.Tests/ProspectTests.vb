@@ -730,6 +730,21 @@ Public Class ProspectTests
         Assert.Equal(0, CInt(api.Executar("SELECT COUNT(*) FROM Dependente WHERE CodFunc_Dep IN (11700, 11701)")))
     End Sub
 
+    ''' <summary>A stored prospect with no CPF/CNPJ, saved again under its number still without one, is changed in place.</summary>
+    <Fact>
+    Public Sub ProspectSemCpfGravadoDeNovoEAlterado()
+        api.Permitir("CRPROSPECT")
+        api.Executar("INSERT INTO CanalComunicacao (Num_Ccm, Descr_Ccm, AtInat_Ccm) VALUES (11710, 'Site', 0)")
+        api.Executar("INSERT INTO Prospect (Num_ppt, Nome_ppt, Tipo_ppt, DataCad_ppt, UsrCad_ppt, NumCcm_ppt) VALUES (11710, 'Iara Mota', 0, '2024-05-02', 'ANA', 11710)")
+
+        Assert.Equal("11710", api.Postar("Prospect/GravarProspect", JsonConvert.SerializeObject(New With {
+            .prospect = New With {.numeroProspect = 11710, .nomeProspect = "Iara Mota Reis", .naturezaJuridica = 0, .canalComunicacao = 11710,
+                .dataCadastro = "2024-05-02", .usuarioCadastro = "ANA"},
+            .prospectTelefones = {New With {.ddd = "62", .telefone = "32221171", .tipoTelefone = 0, .principal = True}}})))
+
+        Assert.Equal("Iara Mota Reis", CStr(api.Executar("SELECT Nome_ppt FROM Prospect WHERE Num_ppt = 11710")))
+    End Sub
+
     ''' <summary>A prospect saved with its linked person updated (atualizarPessoas) comments on the person the address it had before and the one it takes.</summary>
     <Fact>
     Public Sub EnderecoDaPessoaAtualizadoPeloProspectComentaOAnterior()
