@@ -54,6 +54,7 @@ Partial Public Class GerManutencaoPat
                 Using manutencao As New Repositorio.Manutencao
                     manutencao.Delete(NumeroPatrimonio, NumeroManutencao)
                 End Using
+                AtualizarStatusPatrimonio(NumeroPatrimonio)
             End If
 
             Return resultado

@@ -105,6 +105,18 @@ Public Class ManutencaoPatrimonioTests
         Assert.Equal(2, CInt(api.Executar("SELECT SUM(Num_Mnt) FROM Manutencao WHERE NumPat_Mnt = 11021")))
     End Sub
 
+    ''' <summary>Deleting an asset's only open maintenance takes the asset out of maintenance (6 back to 1); an asset with another open maintenance stays in it.</summary>
+    <Fact>
+    Public Sub ManutencaoExcluidaTiraOPatrimonioDeManutencao()
+        api.Executar("INSERT INTO Patrimonio (Num_Pat, Empresa_Pat, Obra_Pat, CodPat_Pat, Status_Pat) VALUES (10450, 10450, 'M1045', 'PAT10450', 6), (10451, 10450, 'M1045', 'PAT10451', 6)")
+        api.Executar("INSERT INTO Manutencao (NumPat_Mnt, Num_Mnt, Empresa_Mnt, Obra_Mnt, Status_Mnt) VALUES (10450, 1, 10450, 'M1045', 0), (10451, 1, 10450, 'M1045', 0), (10451, 2, 10450, 'M1045', 1)")
+
+        api.Postar("ManutencaoPatrimonio/ExcluirManutencaoPatrimonio", "{""numero_manutencao"":1,""numero_patrimonio"":10450}")
+        api.Postar("ManutencaoPatrimonio/ExcluirManutencaoPatrimonio", "{""numero_manutencao"":1,""numero_patrimonio"":10451}")
+
+        Assert.Equal("1 6", CStr(api.Executar("SELECT CAST((SELECT Status_Pat FROM Patrimonio WHERE Num_Pat = 10450) AS VARCHAR) + ' ' + CAST((SELECT Status_Pat FROM Patrimonio WHERE Num_Pat = 10451) AS VARCHAR)")))
+    End Sub
+
     ''' <summary>A stored item not yet quoted (no quoted insumo) is matched by its own insumo code and altered.</summary>
     <Fact>
     Public Sub ItemSemInsumoCotadoEAlterado()
