@@ -820,6 +820,8 @@ Imports Talledex.UAU.DAL
                             ' back unchanged.
                             If Not repTerreno.IsColumnNull(Terreno.ColumnNames.Numvtwf_Terr) Then
                                 terrenoInfo.Numvtwf_Terr = repTerreno.GetInfoData.Numvtwf_Terr
+                            Else
+                                terrenoInfo.SetColumnNull(Terreno.ColumnNames.Numvtwf_Terr)
                             End If
                             If terrenoInfo.CodCateg_Terr <> repTerreno.GetInfoData.CodCateg_Terr Then
                                 Me.GravarWorkFlowVinculadoTerreno(terrenoInfo, usuarioLogado, Enumeradores.AcaoRegistro.Alterar)

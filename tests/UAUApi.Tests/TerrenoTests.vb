@@ -212,4 +212,22 @@ Public Class TerrenoTests
 
         Assert.Equal("-16.1 -49.1", CStr(api.Executar("SELECT Latitude_CoorTerr + ' ' + Longitude_CoorTerr FROM CoordenadasTerreno WHERE Codigo_CoorTerr = 'T67000'")))
     End Sub
+
+    ''' <summary>
+    ''' A stored plot with no workflow link, saved again with its category cleared and a link number sent that is another
+    ''' plot's, gets no link and leaves that other plot's link in place: only a link the plot holds is its own to remove.
+    ''' </summary>
+    <Fact>
+    Public Sub TerrenoSemVinculoDeWorkflowNaoApagaOVinculoEnviado()
+        api.Permitir("VBTERRENO")
+        api.Executar("INSERT INTO Terreno (Codigo_Terr, Descricao_Terr, Area_Terr, AreaSaldo_Terr, CodCateg_Terr, UsrCad_Terr, DataCad_Terr) VALUES ('T16600', 'Gleba 16600', 1000, 1000, 'C16600', 'ANA', '2024-01-01')")
+        api.Executar("INSERT INTO Terreno (Codigo_Terr, Descricao_Terr, Area_Terr, AreaSaldo_Terr, Numvtwf_Terr) VALUES ('T16601', 'Gleba 16601', 1000, 1000, 16600)")
+        api.Executar("INSERT INTO VinculoTabelaWorkFlow (Num_vtwf, Tipo_vtwf) VALUES (16600, 0)")
+
+        api.Postar("Terreno/GravarTerreno", "{""login_usuario"":"""",""cod_terreno"":""T16600"",""desc_terreno"":""Gleba 16600"",""descdetalhada_terreno"":""Perto do rio""," &
+            """area_total"":1000,""numvt_wf"":16600,""codigo_categ"":"""",""coordenadas"":[]}")
+
+        Assert.Equal(1, CInt(api.Executar("SELECT COUNT(*) FROM VinculoTabelaWorkFlow WHERE Num_vtwf = 16600")))
+        Assert.Equal(1, CInt(api.Executar("SELECT COUNT(*) FROM Terreno WHERE Codigo_Terr = 'T16600' AND Numvtwf_Terr IS NULL AND CodCateg_Terr IS NULL")))
+    End Sub
 End Class
