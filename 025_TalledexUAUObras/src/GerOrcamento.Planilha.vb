@@ -260,9 +260,10 @@ Partial Public Class GerOrcamento
     End Sub
 
     ''' <summary>
-    ''' The follow-ups (PlanilhaAcServico) of one structure (sequence) of a service of an item.
+    ''' The follow-ups (PlanilhaAcServico) of one structure (sequence) of a service of an item, or, with Like, of the
+    ''' structures whose sequence matches the pattern given.
     ''' </summary>
-    Public Function ConsultarPlanilhaAcServico(ByVal empresa As Integer, ByVal codObra As String, ByVal numOrcamento As Integer, ByVal servico As String, ByVal item As String, ByVal sequencia As String) As PlanilhaAcServico
+    Public Function ConsultarPlanilhaAcServico(ByVal empresa As Integer, ByVal codObra As String, ByVal numOrcamento As Integer, ByVal servico As String, ByVal item As String, ByVal sequencia As String, Optional ByVal operador As WhereParameter.Operand = WhereParameter.Operand.Equal) As PlanilhaAcServico
         Dim acompanhamento As New PlanilhaAcServico
 
         Try
@@ -273,6 +274,7 @@ Partial Public Class GerOrcamento
                 .Where.Serv_pas.Value = servico
                 .Where.Item_pas.Value = item
                 .Where.Sequencia_pas.Value = sequencia
+                .Where.Sequencia_pas.Operator = operador
                 .Query.Load()
             End With
 

@@ -443,6 +443,24 @@ Public Class OrcamentoTests
     End Sub
 
     ''' <summary>
+    ''' A level of a budget service's structure is not deleted while a line under it has a follow-up: the level would take that line
+    ''' with it, so the answer says the structure has a follow-up and both stay.
+    ''' </summary>
+    <Fact>
+    Public Sub NivelDaEstruturaComAcompanhamentoAbaixoNaoExcluido()
+        api.Executar("INSERT INTO Planilha (Empresa_pla, Obra_pla, NumOrca_pla, Serv_pla, Item_pla, Qdade_pla) VALUES (15801, 'O1581', 1, 'S1581', '01', 10)")
+        api.Executar("INSERT INTO Orcamento (Empresa_orc, Obra_orc, Cod_orc, Desc_orc, Calculado_orc) VALUES (15801, 'O1581', 1, 'Torre', 1)")
+        api.Executar("INSERT INTO EstruturaOrca (Empresa_eo, Obra_eo, NumOrca_eo, Item_eo, Serv_eo, Sequencia_eo, Tipo_eo, Qtde_eo) VALUES (15801, 'O1581', 1, '01', 'S1581', '1', 0, 4), (15801, 'O1581', 1, '01', 'S1581', '1.1', 1, 4)")
+        api.Executar("INSERT INTO PlanilhaAcServico (Empresa_pas, Obra_pas, NumOrca_pas, Serv_pas, Item_pas, Sequencia_pas, Periodo_pas, Num_pas, Qtde_pas) VALUES (15801, 'O1581', 1, 'S1581', '01', '1.1', '2024-03-01', 1, 1)")
+
+        Dim resposta = api.Cliente.PostAsync("api/v1/Orcamento/ExcluirEstruturaServicoDeOrcamento", New StringContent("{""EstruturasDeServicoDeOrcamento"":[{""empresa"":15801," &
+            """obra"":""O1581"",""numOrcamento"":1,""item"":""01"",""servico"":""S1581"",""sequencia"":""1""}]}", Text.Encoding.UTF8, "application/json")).Result
+
+        Assert.Contains("A estrutura possui acompanhamento e não poderá ser excluída.", resposta.Content.ReadAsStringAsync().Result)
+        Assert.Equal(2, CInt(api.Executar("SELECT COUNT(*) FROM EstruturaOrca WHERE Empresa_eo = 15801")))
+    End Sub
+
+    ''' <summary>
     ''' Deleting a sequence of a budget service's structure takes that service's structure schedule with it; another service of the
     ''' same item keeps its own.
     ''' </summary>

@@ -2174,7 +2174,8 @@ Public Class Orcamento
         Dim resultado As New ResultadoExecucao
         Try
             'Verificar se uma estrutura possui acompanhamento
-            If gerOrca.ConsultarPlanilhaAcServico(empresa, obra, numOrcamento, servico, item, sequencia).RowCount > 0 Then
+            If gerOrca.ConsultarPlanilhaAcServico(empresa, obra, numOrcamento, servico, item, sequencia).RowCount > 0 OrElse
+               gerOrca.ConsultarPlanilhaAcServico(empresa, obra, numOrcamento, servico, item, sequencia + ".%", WhereParameter.Operand.Like).RowCount > 0 Then
                 resultado.Mensagem = $"Código do serviço: {servico}"
                 resultado.Mensagem = $"Código do item: {item}"
                 resultado.Mensagem = $"Sequência da estrutura: {sequencia}"
