@@ -91,30 +91,21 @@ Public Class ManutencaoPatrimonioTests
         Assert.Equal(1, CInt(api.Executar("SELECT COUNT(*) FROM ItensManut WHERE NumPat_ItensMnt = 11020")))
     End Sub
 
-    ''' <summary>A maintenance still 'Criada' (0) with nothing linked is deleted; one past it (1) stays, with the reason answered.</summary>
+    ''' <summary>A maintenance still 'Criada' (0) with nothing linked is deleted, and its asset leaves maintenance (6 back to 1) when no other maintenance is open; one past it (1) stays, with the reason answered, and keeps its asset in maintenance (6).</summary>
     <Fact>
     Public Sub SoManutencaoCriadaEExcluida()
-        api.Executar("INSERT INTO Manutencao (NumPat_Mnt, Num_Mnt, Empresa_Mnt, Obra_Mnt, Status_Mnt) VALUES (11021, 1, 11, 'M1102', 0), (11021, 2, 11, 'M1102', 1)")
+        api.Executar("INSERT INTO Patrimonio (Num_Pat, Empresa_Pat, Obra_Pat, CodPat_Pat, Status_Pat) VALUES (11021, 11, 'M1102', 'PAT11021', 6), (10450, 10450, 'M1045', 'PAT10450', 6)")
+        api.Executar("INSERT INTO Manutencao (NumPat_Mnt, Num_Mnt, Empresa_Mnt, Obra_Mnt, Status_Mnt) VALUES (11021, 1, 11, 'M1102', 0), (11021, 2, 11, 'M1102', 1), (10450, 1, 10450, 'M1045', 0)")
 
         api.Postar("ManutencaoPatrimonio/ExcluirManutencaoPatrimonio", "{""numero_manutencao"":1,""numero_patrimonio"":11021}")
+        api.Postar("ManutencaoPatrimonio/ExcluirManutencaoPatrimonio", "{""numero_manutencao"":1,""numero_patrimonio"":10450}")
         Dim recusa = api.Cliente.PostAsync("api/v1/ManutencaoPatrimonio/ExcluirManutencaoPatrimonio", New StringContent(
             "{""numero_manutencao"":2,""numero_patrimonio"":11021}", Text.Encoding.UTF8, "application/json")).Result
         Assert.Equal(HttpStatusCode.BadRequest, recusa.StatusCode)
         Assert.Contains("'Criada'", recusa.Content.ReadAsStringAsync().Result)
 
         Assert.Equal(2, CInt(api.Executar("SELECT SUM(Num_Mnt) FROM Manutencao WHERE NumPat_Mnt = 11021")))
-    End Sub
-
-    ''' <summary>Deleting an asset's only open maintenance takes the asset out of maintenance (6 back to 1); an asset with another open maintenance stays in it.</summary>
-    <Fact>
-    Public Sub ManutencaoExcluidaTiraOPatrimonioDeManutencao()
-        api.Executar("INSERT INTO Patrimonio (Num_Pat, Empresa_Pat, Obra_Pat, CodPat_Pat, Status_Pat) VALUES (10450, 10450, 'M1045', 'PAT10450', 6), (10451, 10450, 'M1045', 'PAT10451', 6)")
-        api.Executar("INSERT INTO Manutencao (NumPat_Mnt, Num_Mnt, Empresa_Mnt, Obra_Mnt, Status_Mnt) VALUES (10450, 1, 10450, 'M1045', 0), (10451, 1, 10450, 'M1045', 0), (10451, 2, 10450, 'M1045', 1)")
-
-        api.Postar("ManutencaoPatrimonio/ExcluirManutencaoPatrimonio", "{""numero_manutencao"":1,""numero_patrimonio"":10450}")
-        api.Postar("ManutencaoPatrimonio/ExcluirManutencaoPatrimonio", "{""numero_manutencao"":1,""numero_patrimonio"":10451}")
-
-        Assert.Equal("1 6", CStr(api.Executar("SELECT CAST((SELECT Status_Pat FROM Patrimonio WHERE Num_Pat = 10450) AS VARCHAR) + ' ' + CAST((SELECT Status_Pat FROM Patrimonio WHERE Num_Pat = 10451) AS VARCHAR)")))
+        Assert.Equal("6 1", CStr(api.Executar("SELECT CAST((SELECT Status_Pat FROM Patrimonio WHERE Num_Pat = 11021) AS VARCHAR) + ' ' + CAST((SELECT Status_Pat FROM Patrimonio WHERE Num_Pat = 10450) AS VARCHAR)")))
     End Sub
 
     ''' <summary>A stored item not yet quoted (no quoted insumo) is matched by its own insumo code and altered.</summary>
