@@ -419,7 +419,8 @@ Public Class OrcamentoTests
 
     ''' <summary>
     ''' Deleting a sequence of a budget service's structure deletes it with the levels under it, not a sibling whose number begins
-    ''' with the same digits (10 beside 1); a sequence the service's follow-up counts on is not deleted, and the answer says why.
+    ''' with the same digits (10 beside 1); a sequence the service's follow-up counts on is not deleted, nor the level above it that
+    ''' would take it along, and the answer says why.
     ''' </summary>
     <Fact>
     Public Sub EstruturaExcluidaSemAIrmaDeMesmoInicioEComAcompanhamentoRecusada()
@@ -436,28 +437,12 @@ Public Class OrcamentoTests
         Assert.Equal(Net.HttpStatusCode.OK, excluir("1").StatusCode)
         Dim sequencias = Function() CStr(api.Executar("SELECT MIN(Sequencia_eo) + ' ' + MAX(Sequencia_eo) + ' ' + CAST(COUNT(*) AS VARCHAR(3)) FROM EstruturaOrca WHERE Obra_eo = 'O3105'"))
         Assert.Equal("10 2.1 3", sequencias())
-        Dim recusada = excluir("2.1")
-        Assert.Equal(Net.HttpStatusCode.BadRequest, recusada.StatusCode)
-        Assert.Contains("A estrutura possui acompanhamento e não poderá ser excluída.", recusada.Content.ReadAsStringAsync().Result)
-        Assert.Equal("10 2.1 3", sequencias())
-    End Sub
-
-    ''' <summary>
-    ''' A level of a budget service's structure is not deleted while a line under it has a follow-up: the level would take that line
-    ''' with it, so the answer says the structure has a follow-up and both stay.
-    ''' </summary>
-    <Fact>
-    Public Sub NivelDaEstruturaComAcompanhamentoAbaixoNaoExcluido()
-        api.Executar("INSERT INTO Planilha (Empresa_pla, Obra_pla, NumOrca_pla, Serv_pla, Item_pla, Qdade_pla) VALUES (15801, 'O1581', 1, 'S1581', '01', 10)")
-        api.Executar("INSERT INTO Orcamento (Empresa_orc, Obra_orc, Cod_orc, Desc_orc, Calculado_orc) VALUES (15801, 'O1581', 1, 'Torre', 1)")
-        api.Executar("INSERT INTO EstruturaOrca (Empresa_eo, Obra_eo, NumOrca_eo, Item_eo, Serv_eo, Sequencia_eo, Tipo_eo, Qtde_eo) VALUES (15801, 'O1581', 1, '01', 'S1581', '1', 0, 4), (15801, 'O1581', 1, '01', 'S1581', '1.1', 1, 4)")
-        api.Executar("INSERT INTO PlanilhaAcServico (Empresa_pas, Obra_pas, NumOrca_pas, Serv_pas, Item_pas, Sequencia_pas, Periodo_pas, Num_pas, Qtde_pas) VALUES (15801, 'O1581', 1, 'S1581', '01', '1.1', '2024-03-01', 1, 1)")
-
-        Dim resposta = api.Cliente.PostAsync("api/v1/Orcamento/ExcluirEstruturaServicoDeOrcamento", New StringContent("{""EstruturasDeServicoDeOrcamento"":[{""empresa"":15801," &
-            """obra"":""O1581"",""numOrcamento"":1,""item"":""01"",""servico"":""S1581"",""sequencia"":""1""}]}", Text.Encoding.UTF8, "application/json")).Result
-
-        Assert.Contains("A estrutura possui acompanhamento e não poderá ser excluída.", resposta.Content.ReadAsStringAsync().Result)
-        Assert.Equal(2, CInt(api.Executar("SELECT COUNT(*) FROM EstruturaOrca WHERE Empresa_eo = 15801")))
+        For Each sequencia In {"2.1", "2"}
+            Dim recusada = excluir(sequencia)
+            Assert.Equal(Net.HttpStatusCode.BadRequest, recusada.StatusCode)
+            Assert.Contains("A estrutura possui acompanhamento e não poderá ser excluída.", recusada.Content.ReadAsStringAsync().Result)
+            Assert.Equal("10 2.1 3", sequencias())
+        Next
     End Sub
 
     ''' <summary>
