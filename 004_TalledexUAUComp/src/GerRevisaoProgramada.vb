@@ -594,6 +594,7 @@ Public Class GerRevisaoProgramada
                     'Alterar o Status da Revisão Programada
                     RevisProgInfo.Status_RevProg = 3
                     AlterarRevisaoProgramada(RevisProgInfo)
+                    Call New GerManutencaoPat().AtualizarStatusPatrimonio(NumeroPatrimonio)
 
                     Tm.CommitTransaction()
                     resultado.Sucesso = True

@@ -51,6 +51,25 @@ Public Class RevisaoProgramadaTests
         Assert.Equal("0 2", CStr(api.Executar("SELECT CAST((SELECT COUNT(*) FROM Manutencao WHERE NumPat_Mnt = 54100) AS VARCHAR) + ' ' + CAST(Status_RevProg AS VARCHAR) FROM RevisaoProgramada WHERE NumPat_RevProg = 54100")))
     End Sub
 
+    ''' <summary>The maintenance generated from an approved revision puts its free asset in maintenance (1 to 6), as a maintenance saved on its own does.</summary>
+    <Fact>
+    Public Sub ManutencaoGeradaPoeOPatrimonioEmManutencao()
+        For Each comando In {
+            "INSERT INTO InsumosGeral (Cod_ins, Descr_ins) VALUES ('I14800', 'Caminhao'), ('O14800', 'Oleo')",
+            "INSERT INTO Unidade (Cod_Un, Descricao_Un) VALUES ('U1480', 'Litro')",
+            "INSERT INTO SubGrupoPatrimonio (Codigo_SubGrPat, Descricao_SubGrPat) VALUES (14800, 'Caminhoes')",
+            "INSERT INTO RevisaoGeral (Codigo_RevGer, Descricao_RevGer) VALUES (14800, 'Troca de oleo')",
+            "INSERT INTO Patrimonio (Num_Pat, Empresa_Pat, Obra_Pat, CodIns_Pat, CodPat_Pat, Status_Pat) VALUES (14800, 14800, '14800', 'I14800', 'CAM-148', 1)",
+            "INSERT INTO Equipamento (NumPat_Equ, Placa_Equ) VALUES (14800, 'ABC1480')",
+            "INSERT INTO RevisaoProgramada (NumPat_RevProg, CodRevPat_RevProg, Num_RevProg, Programacao_RevProg, Status_RevProg, DataAlt_RevProg, UsrAlt_RevProg) VALUES (14800, 14800, 1, 0, 2, '2024-05-02', 'ANA')",
+            "INSERT INTO ItensRevisaoProgramada (CodRevProg_ItensRevProg, NumPat_ItensRevProg, NumRevProg_ItensRevProg, NumSeq_ItensRevProg, CodIns_ItensRevProg, Quantidade_ItensRevProg, CodUn_ItensRevProg, ValorUnit_ItensRevProg, CodSubGrPat_ItensRevProg, Tarefa_ItensRevProg, Origem_ItensRevProg) VALUES (14800, 14800, 1, 1, 'O14800', 20, 'U1480', 30, 14800, 0, 0)"}
+            api.Executar(comando)
+        Next
+
+        api.Postar("RevisaoProgramada/GerarManutencaoPatrimonio", "{""numero_revisao"": 1, ""codigo_revisao"": 14800, ""numero_patrimonio"": 14800, ""usuario"": ""ANA""}")
+        Assert.Equal("1 6", CStr(api.Executar("SELECT CAST((SELECT COUNT(*) FROM Manutencao WHERE NumPat_Mnt = 14800) AS VARCHAR) + ' ' + CAST(Status_Pat AS VARCHAR) FROM Patrimonio WHERE Num_Pat = 14800")))
+    End Sub
+
     ''' <summary>
     ''' A new programmed revision takes the asset's next number; saving its items updates those sent, inserts the new ones
     ''' and drops a left-out one of origin 2; deleting the revision deletes its items too.
