@@ -719,6 +719,7 @@ Public Class GerCapRhAlocacao
                 With repAlocacao
                     .LoadByPrimaryKey(infoCapRhAlocacao.Num_CapRhAloc)
                     infoAnterior = .GetInfoData()
+                    If Not infoAnterior.IsColumnNull(infoAnterior.ColumnNames.Anexo_CapRhAloc) Then infoCapRhAlocacao.Anexo_CapRhAloc = infoAnterior.Anexo_CapRhAloc
                     .Alter(infoCapRhAlocacao)
                     GravarComentarioAlteracao(infoAnterior, infoCapRhAlocacao)
                 End With

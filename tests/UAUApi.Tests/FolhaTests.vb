@@ -126,6 +126,26 @@ Public Class FolhaTests
         Assert.Equal(10, CInt(api.Executar("SELECT Qtde_CapRhAloc FROM CapRhAlocacao WHERE NumCapRh_CapRhAloc = 70001 AND Obra_CapRhAloc = 'AO7'")))
     End Sub
 
+    ''' <summary>An allocation saved again keeps the attachment mark of its stored row.</summary>
+    <Fact>
+    Public Sub AlocacaoGravadaDeNovoMantemAMarcaDeAnexo()
+        api.Permitir("FLALOCACAOMAODEOBRA")
+        api.Executar("INSERT INTO Empresas (Codigo_emp, Desc_emp, CGC_emp) VALUES (15900, 'Folha 15900', '15900000100')")
+        api.Executar("INSERT INTO EmpRH (Empresa_erh, DataUltMes_erh) VALUES (15900, '2024-04-01')")
+        api.Executar("INSERT INTO Obras (Empresa_obr, Cod_obr, Descr_obr) VALUES (15900, 'AQ9', 'Sede'), (15900, 'AR9', 'Canteiro')")
+        api.Executar("INSERT INTO ObrUsr (Emp_uo, Obr_uo, Usr_uo) VALUES (15900, 'AQ9', ''), (15900, 'AR9', '')")
+        api.Executar("INSERT INTO Pessoas (Cod_pes, Nome_pes) VALUES (15900, 'Operario 15900')")
+        api.Executar("INSERT INTO CapacitacaoRH (Num_CapRH, CodPes_CapRH, Empresa_CapRH, Obra_CapRH, MatFunc_CapRH, DtAdimissao_CapRH) VALUES (15900, 15900, 15900, 'AQ9', '15900', '2020-01-01')")
+        api.Executar("INSERT INTO LotacaoTributaria (Num_LotTrib, EmpObr_LotTrib, CodObr_LotTrib, DataInicio_LotTrib) VALUES (15900, 15900, 'AR9', '2020-01-01')")
+        api.Executar("INSERT INTO CapRhAlocacao (Empresa_CapRhAloc, Obra_CapRhAloc, NumCapRh_CapRhAloc, Qtde_CapRhAloc, DataFolha_CapRhAloc, Anexo_CapRhAloc) VALUES (15900, 'AR9', 15900, 10, '2024-05-01', 4)")
+
+        Dim resposta = api.Postar("Folha/GravarAlocacaoMaoObra", "{""ListaAlocacao"":[{""CodEmpresaLotacao"":15900,""Matricula"":""15900""," &
+            """MesFolha"":""2024-05-17"",""CodEmpresaAlocacao"":15900,""CodObraAlocacao"":""AR9"",""QtdeAlocada"":10}]}")
+
+        Assert.Equal("", resposta)
+        Assert.Equal(4, CInt(api.Executar("SELECT ISNULL(Anexo_CapRhAloc, 0) FROM CapRhAlocacao WHERE NumCapRh_CapRhAloc = 15900")))
+    End Sub
+
     ''' <summary>
     ''' An employee on a leave still open (no return date) since before the month counts the whole month as not worked, paid by
     ''' social security past the motive's 15 days: an allocation of 10 days that month is refused.
