@@ -681,7 +681,8 @@ Public Class ProspectTests
 
     ''' <summary>
     ''' A stored prospect saved again under its number is changed in place: its name is the one sent, its phones the ones sent,
-    ''' and who registered it and when are kept whatever the request says; another prospect's phone stays.
+    ''' and who registered it and when are kept whatever the request says; another prospect's phone stays. One stored with no
+    ''' CPF/CNPJ is changed in place as well and takes the one sent.
     ''' </summary>
     <Fact>
     Public Sub ProspectGravadoDeNovoEAlteradoNoLugar()
@@ -702,6 +703,12 @@ Public Class ProspectTests
         Assert.Equal("Rosa Dias Lima ANA 2024-05-02", CStr(api.Executar("SELECT Nome_ppt + ' ' + UsrCad_ppt + ' ' + CONVERT(VARCHAR(10), DataCad_ppt, 120) FROM Prospect WHERE Num_ppt = 25730")))
         Assert.Equal("32225739 1", CStr(api.Executar("SELECT MAX(Fone_ptl) + ' ' + CAST(COUNT(*) AS VARCHAR) FROM ProspectTel WHERE NumProsp_ptl = 25730")))
         Assert.Equal("32225731", CStr(api.Executar("SELECT Fone_ptl FROM ProspectTel WHERE NumProsp_ptl = 25731")))
+
+        Assert.Equal("25731", api.Postar("Prospect/GravarProspect", JsonConvert.SerializeObject(New With {
+            .prospect = New With {.numeroProspect = 25731, .nomeProspect = "Rui Dias Lima", .naturezaJuridica = 0, .cpfCnpj = "25731257345", .canalComunicacao = 25730,
+                .dataCadastro = "2024-05-02", .usuarioCadastro = "ANA"},
+            .prospectTelefones = {New With {.ddd = "62", .telefone = "32225731", .tipoTelefone = 0, .principal = True}}})))
+        Assert.Equal("Rui Dias Lima 25731257345", CStr(api.Executar("SELECT Nome_ppt + ' ' + CPF_ppt FROM Prospect WHERE Num_ppt = 25731")))
     End Sub
 
     ''' <summary>
@@ -728,21 +735,6 @@ Public Class ProspectTests
 
         Assert.Equal(1, CInt(api.Executar("SELECT COUNT(*) FROM ProspectDependente WHERE NumPpt_Pdep = 11700 AND NumPptDep_Pdep = 11701")))
         Assert.Equal(0, CInt(api.Executar("SELECT COUNT(*) FROM Dependente WHERE CodFunc_Dep IN (11700, 11701)")))
-    End Sub
-
-    ''' <summary>A stored prospect with no CPF/CNPJ, saved again under its number still without one, is changed in place.</summary>
-    <Fact>
-    Public Sub ProspectSemCpfGravadoDeNovoEAlterado()
-        api.Permitir("CRPROSPECT")
-        api.Executar("INSERT INTO CanalComunicacao (Num_Ccm, Descr_Ccm, AtInat_Ccm) VALUES (11710, 'Site', 0)")
-        api.Executar("INSERT INTO Prospect (Num_ppt, Nome_ppt, Tipo_ppt, DataCad_ppt, UsrCad_ppt, NumCcm_ppt) VALUES (11710, 'Iara Mota', 0, '2024-05-02', 'ANA', 11710)")
-
-        Assert.Equal("11710", api.Postar("Prospect/GravarProspect", JsonConvert.SerializeObject(New With {
-            .prospect = New With {.numeroProspect = 11710, .nomeProspect = "Iara Mota Reis", .naturezaJuridica = 0, .canalComunicacao = 11710,
-                .dataCadastro = "2024-05-02", .usuarioCadastro = "ANA"},
-            .prospectTelefones = {New With {.ddd = "62", .telefone = "32221171", .tipoTelefone = 0, .principal = True}}})))
-
-        Assert.Equal("Iara Mota Reis", CStr(api.Executar("SELECT Nome_ppt FROM Prospect WHERE Num_ppt = 11710")))
     End Sub
 
     ''' <summary>A prospect saved with its linked person updated (atualizarPessoas) comments on the person the address it had before and the one it takes.</summary>
