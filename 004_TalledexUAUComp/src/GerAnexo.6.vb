@@ -608,6 +608,7 @@ Partial Public Class GerAnexo
                 ' being deleted.
                 Try
                     ExcluirAnexo(numero)
+                    AtualizarVinculos(TipoAnexo.Arquivos, identificador, Convert.ToString(row("Empresa_arq")), True)
                     Dim mensagem = $"[Exclusão de anexo] - Caixa de obras.{vbCrLf}" &
                                     $"Identificador: {identificador}{vbCrLf}" &
                                     $"Arquivo: {caminhoCompleto}{vbCrLf}"

@@ -66,6 +66,18 @@ Public Class AnexoTests
         Assert.Equal(1, CInt(api.Executar("SELECT COUNT(*) FROM ArquivoVinculado WHERE Identificador_arq = 'PESSOAS 11131'")))
     End Sub
 
+    ''' <summary>Deleting every file of a person clears the files bit (4) of the person's attachment column, keeping the comment bit.</summary>
+    <Fact>
+    Public Sub AnexosDaChaveExcluidosTiramOVinculoDeArquivosDoRegistro()
+        api.Executar(VinculoPessoas)
+        api.Executar("INSERT INTO Pessoas (Cod_pes, Nome_pes, Anexos_pes) VALUES (16710, 'Lia', 5)")
+        api.Executar("INSERT INTO ArquivoVinculado (Identificador_arq, Empresa_arq, Caminho_arq, Origem_arq) VALUES ('PESSOAS 16710', 0, '\a16710.txt', 1), ('PESSOAS 16710', 0, '\b16710.txt', 1)")
+
+        api.Postar("Anexo/ExcluirAnexos", "{""identificador"":""PESSOAS 16710"",""origem"":1}")
+
+        Assert.Equal(1, CInt(api.Executar("SELECT Anexos_pes FROM Pessoas WHERE Cod_pes = 16710")))
+    End Sub
+
     ''' <summary>
     ''' A public comment on a person is stored under the person's key with the user and text; a private one for a user who
     ''' doesn't exist is refused and not stored.
