@@ -10,7 +10,7 @@ Public Class RevisaoProgramadaTests
 
     ''' <summary>
     ''' An approved programmed revision of an asset becomes a preventive maintenance of its work, with the revision's
-    ''' items but the cleaning ones, and the revision is marked as generated.
+    ''' items but the cleaning ones, the revision is marked as generated and the free asset is put in maintenance (1 to 6).
     ''' </summary>
     <Fact>
     Public Sub RevisaoAprovadaGeraManutencaoComSeusItens()
@@ -19,7 +19,7 @@ Public Class RevisaoProgramadaTests
             "INSERT INTO Unidade (Cod_Un, Descricao_Un) VALUES ('L', 'Litro')",
             "INSERT INTO SubGrupoPatrimonio (Codigo_SubGrPat, Descricao_SubGrPat) VALUES (3001, 'Caminhoes')",
             "INSERT INTO RevisaoGeral (Codigo_RevGer, Descricao_RevGer, FreqUtilizacao_RevGer, AntUtilizacao_RevGer) VALUES (3001, 'Troca de oleo', 250, 10)",
-            "INSERT INTO Patrimonio (Num_Pat, Empresa_Pat, Obra_Pat, CodIns_Pat, CodPat_Pat, Status_Pat) VALUES (3001, 3001, '3001', 'OL3001', 'CAM-1', 0)",
+            "INSERT INTO Patrimonio (Num_Pat, Empresa_Pat, Obra_Pat, CodIns_Pat, CodPat_Pat, Status_Pat) VALUES (3001, 3001, '3001', 'OL3001', 'CAM-1', 1)",
             "INSERT INTO Equipamento (NumPat_Equ, Placa_Equ) VALUES (3001, 'ABC1234')",
             "INSERT INTO RevisaoProgramada (NumPat_RevProg, CodRevPat_RevProg, Num_RevProg, Programacao_RevProg, Status_RevProg, DataAlt_RevProg, UsrAlt_RevProg) VALUES (3001, 3001, 1, 0, 2, '2024-05-02', 'ANA')",
             "INSERT INTO ItensRevisaoProgramada (CodRevProg_ItensRevProg, NumPat_ItensRevProg, NumRevProg_ItensRevProg, NumSeq_ItensRevProg, CodIns_ItensRevProg, Quantidade_ItensRevProg, CodUn_ItensRevProg, ValorUnit_ItensRevProg, Tarefa_ItensRevProg, Origem_ItensRevProg, CodSubGrPat_ItensRevProg) VALUES (3001, 3001, 1, 1, 'OL3001', 20, 'L', 30, 0, 0, 3001), (3001, 3001, 1, 2, 'LP3001', 1, 'L', 80, 3, 0, 3001)"}
@@ -30,6 +30,7 @@ Public Class RevisaoProgramadaTests
         Assert.Equal("3001 1", api.Executar("SELECT Obra_Mnt + ' ' + CAST(Tipo_mnt AS VARCHAR) FROM Manutencao WHERE NumPat_Mnt = 3001"))
         Assert.Equal("OL3001 1", api.Executar("SELECT MIN(CodIns_ItensMnt) + ' ' + CAST(COUNT(*) AS VARCHAR) FROM ItensManut WHERE NumPat_ItensMnt = 3001"))
         Assert.Equal(3, CInt(api.Executar("SELECT Status_RevProg FROM RevisaoProgramada WHERE NumPat_RevProg = 3001")))
+        Assert.Equal(6, CInt(api.Executar("SELECT Status_Pat FROM Patrimonio WHERE Num_Pat = 3001")))
     End Sub
 
     ''' <summary>An approved revision whose only item is a cleaning one generates no empty maintenance and stays approved.</summary>
@@ -49,25 +50,6 @@ Public Class RevisaoProgramadaTests
 
         Assert.Contains("Trocar", api.Postar("RevisaoProgramada/GerarManutencaoPatrimonio", "{""numero_revisao"": 1, ""codigo_revisao"": 54100, ""numero_patrimonio"": 54100, ""usuario"": ""ANA""}"))
         Assert.Equal("0 2", CStr(api.Executar("SELECT CAST((SELECT COUNT(*) FROM Manutencao WHERE NumPat_Mnt = 54100) AS VARCHAR) + ' ' + CAST(Status_RevProg AS VARCHAR) FROM RevisaoProgramada WHERE NumPat_RevProg = 54100")))
-    End Sub
-
-    ''' <summary>The maintenance generated from an approved revision puts its free asset in maintenance (1 to 6), as a maintenance saved on its own does.</summary>
-    <Fact>
-    Public Sub ManutencaoGeradaPoeOPatrimonioEmManutencao()
-        For Each comando In {
-            "INSERT INTO InsumosGeral (Cod_ins, Descr_ins) VALUES ('I14800', 'Caminhao'), ('O14800', 'Oleo')",
-            "INSERT INTO Unidade (Cod_Un, Descricao_Un) VALUES ('U1480', 'Litro')",
-            "INSERT INTO SubGrupoPatrimonio (Codigo_SubGrPat, Descricao_SubGrPat) VALUES (14800, 'Caminhoes')",
-            "INSERT INTO RevisaoGeral (Codigo_RevGer, Descricao_RevGer) VALUES (14800, 'Troca de oleo')",
-            "INSERT INTO Patrimonio (Num_Pat, Empresa_Pat, Obra_Pat, CodIns_Pat, CodPat_Pat, Status_Pat) VALUES (14800, 14800, '14800', 'I14800', 'CAM-148', 1)",
-            "INSERT INTO Equipamento (NumPat_Equ, Placa_Equ) VALUES (14800, 'ABC1480')",
-            "INSERT INTO RevisaoProgramada (NumPat_RevProg, CodRevPat_RevProg, Num_RevProg, Programacao_RevProg, Status_RevProg, DataAlt_RevProg, UsrAlt_RevProg) VALUES (14800, 14800, 1, 0, 2, '2024-05-02', 'ANA')",
-            "INSERT INTO ItensRevisaoProgramada (CodRevProg_ItensRevProg, NumPat_ItensRevProg, NumRevProg_ItensRevProg, NumSeq_ItensRevProg, CodIns_ItensRevProg, Quantidade_ItensRevProg, CodUn_ItensRevProg, ValorUnit_ItensRevProg, CodSubGrPat_ItensRevProg, Tarefa_ItensRevProg, Origem_ItensRevProg) VALUES (14800, 14800, 1, 1, 'O14800', 20, 'U1480', 30, 14800, 0, 0)"}
-            api.Executar(comando)
-        Next
-
-        api.Postar("RevisaoProgramada/GerarManutencaoPatrimonio", "{""numero_revisao"": 1, ""codigo_revisao"": 14800, ""numero_patrimonio"": 14800, ""usuario"": ""ANA""}")
-        Assert.Equal("1 6", CStr(api.Executar("SELECT CAST((SELECT COUNT(*) FROM Manutencao WHERE NumPat_Mnt = 14800) AS VARCHAR) + ' ' + CAST(Status_Pat AS VARCHAR) FROM Patrimonio WHERE Num_Pat = 14800")))
     End Sub
 
     ''' <summary>
