@@ -367,6 +367,7 @@ Public Class GerAvaliacaoFornecedor
                         infoDados.DtAltAvalFor = Date.Now.Date
                         infoDados.UsrAltAvalFor = usuarioLogado
 
+                        infoDados.Num_AvalFor = repDadosAvaliacao.Num_AvalFor
                         infoDados.UsrCad_AvalFor = repDadosAvaliacao.UsrCad_AvalFor
                         infoDados.DtCad_AvalFor = repDadosAvaliacao.DtCad_AvalFor
 

@@ -62,6 +62,21 @@ Public Class AvaliacaoFornecedorTests
         Assert.Equal("NF 11115 2 3", api.Executar("SELECT Doc_AvalFor + ' ' + CAST(TipoAval_AvalFor AS VARCHAR) + ' ' + CAST(LocalOrigem_AvalFor AS VARCHAR) FROM AvalFornecedor WHERE Emp_AvalFor = 11114 AND CodPes_AvalFor = 11115 AND Num_AvalFor = 3"))
     End Sub
 
+    ''' <summary>An evaluation of an AVALIACAO origin sent again, found by its origin, is changed under its stored number, not the number the row sends.</summary>
+    <Fact>
+    Public Sub AvaliacaoDeOrigemAlteradaSobSeuNumero()
+        api.Permitir("SQAVALIACFORNEC")
+        api.Executar("INSERT INTO AvalFornecedor (Num_AvalFor, CodPes_AvalFor, Emp_AvalFor, Doc_AvalFor, Origem_AvalFor, Parcela_AvalFor, Entregue_AvalFor) VALUES (4, 13510, 13510, 'NF 13510', 'AVALIACAO 13510', 0, 0)")
+        Dim colunas = {"Num_AvalFor:System.Int32:0", "CodPes_AvalFor:System.Int32:13510", "Doc_AvalFor:System.String:""NF 13511""", "Obs_AvalFor:System.String:""""",
+            "Resp_AvalFor:System.String:""ANA""", "CodResp_AvalFor:System.Int32:1", "Emp_AvalFor:System.Int32:13510", "CodObr_AvalFor:System.String:""""",
+            "Anexos_AvalFor:System.Int32:0", "Origem_AvalFor:System.String:""AVALIACAO 13510""", "ProcCont_AvalFor:System.Int32:-1", "novoRegistro:System.Boolean:false"}.
+            Select(Function(c) c.Split(":"c))
+        Dim tabela = "[{" & String.Join(",", colunas.Select(Function(c) $"""{c(0)}"":""{c(1)}""")) & "},{" & String.Join(",", colunas.Select(Function(c) $"""{c(0)}"":{c(2)}")) & "}]"
+
+        Assert.Equal("true", api.Postar("AvaliacaoFornecedor/InserirAvaliacaoFornecedor", Newtonsoft.Json.JsonConvert.SerializeObject(New With {.dadosaval_forn_json = tabela})))
+        Assert.Equal("4 NF 13511", api.Executar("SELECT CAST(Num_AvalFor AS VARCHAR) + ' ' + Doc_AvalFor FROM AvalFornecedor WHERE CodPes_AvalFor = 13510 AND Emp_AvalFor = 13510"))
+    End Sub
+
     ''' <summary>An evaluation by installment sent again as one by process is refused: the route answers false and keeps it.</summary>
     <Fact>
     Public Sub AvaliacaoRecusadaRespondeFalse()
