@@ -604,6 +604,21 @@ Public Class PessoasTests
         Assert.Equal("1|ina55110web|S55110", api.Executar("SELECT ISNULL(CAST(Status_pes AS varchar), '-') + '|' + ISNULL(Login_pes, '-') + '|' + ISNULL(Senha_pes, '-') FROM Pessoas WHERE Cod_pes = 55110"))
     End Sub
 
+    ''' <summary>An import that gives a stored person the same income in another currency changes the income's currency.</summary>
+    <Fact>
+    Public Sub ImportacaoTrocaMoedaDaRendaComMesmoValor()
+        api.Permitir("OBIMPORTADADOS")
+        api.Permitir("GECLI")
+        api.Executar("INSERT INTO Indices (Cod_idx, Descr_idx, AtInat_idx) VALUES ('R168', 'Real 16810', 0), ('U168', 'Dolar 16810', 0)")
+        api.Executar("INSERT INTO Pessoas (Cod_pes, Nome_pes, Tipo_pes, Cpf_pes, AtInat_pes, Status_pes) VALUES (16810, 'Rui 16810', 0, '16810168184', 0, 1)")
+        api.Executar("INSERT INTO SalarioFunc (CodPes_SalF, Num_SalF, NumCapRH_SalF, Renda_SalF, Moeda_SalF) VALUES (16810, 1, NULL, 2000, 'R168')")
+        Dim resposta = api.Cliente.PostAsync("api/v1/Pessoas/ImportarDadosPessoasParaUau", New StringContent(JsonConvert.SerializeObject(New With {.xml =
+            "<PessoaXSD><Pessoa><Descricao>Rui 16810</Descricao><FisJur>0</FisJur><CpfCnpj><Cpf>16810168184</Cpf></CpfCnpj><HabilitaRiscoSacado>0</HabilitaRiscoSacado>" &
+            "<Codigo>0</Codigo><Telefones/><PessoaJuridica/><PessoaFisica><Moeda>U168</Moeda><Valor>2000</Valor></PessoaFisica></Pessoa></PessoaXSD>"}), Text.Encoding.UTF8, "application/json")).Result
+        Assert.True(resposta.IsSuccessStatusCode, resposta.Content.ReadAsStringAsync().Result)
+        Assert.Equal("1 U168", api.Executar("SELECT CAST(COUNT(*) AS varchar) + ' ' + MAX(Moeda_SalF) FROM SalarioFunc WHERE CodPes_SalF = 16810"))
+    End Sub
+
     ''' <summary>A phone checked against the person's own list of two is the person's own (2, PessoaAtual) also when it is not the list's last.</summary>
     <Fact>
     Public Sub TelefoneDaListaDaPropriaPessoaNaoSoOUltimo()

@@ -3818,9 +3818,9 @@ Public Class GerPessoasImpDados
                 '******Alteração******
                 numFun = CType(rsUAU.Fields("Num_SalF").Value, Integer)
 
-                ' Only the amount is compared. When it matches to 4 decimal places nothing is
-                ' written, and Moeda_SalF, UsrAlt_SalF and DataAlt_SalF stay as they were.
-                If Math.Round(rsUAU.Fields("Renda_SalF").Value, 4) = Math.Round(pesImp.PesFis.Valor_pf, 4) Then
+                ' When the amount matches to 4 decimal places and the currency is the same, nothing
+                ' is written, and UsrAlt_SalF and DataAlt_SalF stay as they were.
+                If Math.Round(rsUAU.Fields("Renda_SalF").Value, 4) = Math.Round(pesImp.PesFis.Valor_pf, 4) AndAlso rsUAU.Fields("Moeda_SalF").Value.ToString() = pesImp.PesFis.Moeda_pf Then
                     Return
                 End If
 
