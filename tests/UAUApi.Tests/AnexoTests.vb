@@ -54,9 +54,14 @@ Public Class AnexoTests
         Assert.Equal({"ok27010.txt"}, Directory.GetFiles(pasta, "*27010*").Select(Function(f) Path.GetFileName(f)))
     End Sub
 
-    ''' <summary>Deleting the attachments of a key removes its linked files and answers how many were found and deleted.</summary>
+    ''' <summary>
+    ''' Deleting the attachments of a key removes its linked files, answers how many were found and deleted, and clears the
+    ''' files bit (4) of the record's attachment column, keeping the comment bit.
+    ''' </summary>
     <Fact>
     Public Sub AnexosDaChaveExcluidos()
+        api.Executar(VinculoPessoas)
+        api.Executar("INSERT INTO Pessoas (Cod_pes, Nome_pes, Anexos_pes) VALUES (11130, 'Lia', 5)")
         api.Executar("INSERT INTO ArquivoVinculado (Identificador_arq, Empresa_arq, Caminho_arq, Origem_arq) VALUES ('PESSOAS 11130', 0, '\a11130.txt', 1), ('PESSOAS 11130', 0, '\b11130.txt', 1), ('PESSOAS 11131', 0, '\c11131.txt', 1)")
 
         Dim resposta = JObject.Parse(api.Postar("Anexo/ExcluirAnexos", "{""identificador"":""PESSOAS 11130"",""origem"":1}"))
@@ -64,18 +69,7 @@ Public Class AnexoTests
         Assert.Equal("success 2 2", $"{resposta("status")} {resposta("encontrados")} {resposta("excluidos")}")
         Assert.Equal(0, CInt(api.Executar("SELECT COUNT(*) FROM ArquivoVinculado WHERE Identificador_arq = 'PESSOAS 11130'")))
         Assert.Equal(1, CInt(api.Executar("SELECT COUNT(*) FROM ArquivoVinculado WHERE Identificador_arq = 'PESSOAS 11131'")))
-    End Sub
-
-    ''' <summary>Deleting every file of a person clears the files bit (4) of the person's attachment column, keeping the comment bit.</summary>
-    <Fact>
-    Public Sub AnexosDaChaveExcluidosTiramOVinculoDeArquivosDoRegistro()
-        api.Executar(VinculoPessoas)
-        api.Executar("INSERT INTO Pessoas (Cod_pes, Nome_pes, Anexos_pes) VALUES (16710, 'Lia', 5)")
-        api.Executar("INSERT INTO ArquivoVinculado (Identificador_arq, Empresa_arq, Caminho_arq, Origem_arq) VALUES ('PESSOAS 16710', 0, '\a16710.txt', 1), ('PESSOAS 16710', 0, '\b16710.txt', 1)")
-
-        api.Postar("Anexo/ExcluirAnexos", "{""identificador"":""PESSOAS 16710"",""origem"":1}")
-
-        Assert.Equal(1, CInt(api.Executar("SELECT Anexos_pes FROM Pessoas WHERE Cod_pes = 16710")))
+        Assert.Equal(1, CInt(api.Executar("SELECT Anexos_pes FROM Pessoas WHERE Cod_pes = 11130")))
     End Sub
 
     ''' <summary>
