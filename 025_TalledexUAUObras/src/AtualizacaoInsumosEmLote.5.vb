@@ -200,8 +200,8 @@ Partial Public Class AtualizacaoInsumosEmLote
                 ' se não está já na base de dados, então tanto faz por construção, porque é jogado aqui para inserir um novo registro, diferente de "se estiver na base de dados", 
                 ' quando a validação já garantiu que tem um e só um
                 _insumosSGQ = New InsumosSGQInfo() With {.CodInsumo_ins = _itemInsumoGeral.Cod_ins}
-                ' TryGetValue sets this to Nothing on a miss, so _insumosSGQ stays the empty row
-                ' above when no SGQ row exists for the code.
+                ' TryGetValue sets this to Nothing on a miss, so _insumosSGQ stays the row above,
+                ' with only its code, when no SGQ row exists for the code.
                 Dim insumosSGQEncontrado As New InsumosSGQInfo()
                 hashGERInsumosSgq.TryGetValue(_coInsGeral, insumosSGQEncontrado)
 
