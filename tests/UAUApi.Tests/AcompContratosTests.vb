@@ -372,7 +372,9 @@ Public Class AcompContratosTests
 
     ''' <summary>
     ''' A contract item's follow-up sent again under its code is changed in place: its quantity, share and dates change, and
-    ''' who made it, when, its general number and the contract's number control are kept, as is the contract's other follow-up.
+    ''' who made it, when, its general number and the contract's number control are kept, as is the contract's other follow-up;
+    ''' the material applications it had (ItensContratoVinculoAcomp) are cleared, as the list save does with the bulletin the
+    ''' route builds for it: no application is left of the quantity it no longer has.
     ''' </summary>
     <Fact>
     Public Sub AcompanhamentoAlteradoPeloCodigoGuardaQuemOFez()
@@ -381,9 +383,13 @@ Public Class AcompContratosTests
         api.Executar("INSERT INTO Empresas (Codigo_emp, Desc_emp) VALUES (29600, 'Empresa 29600')")
         api.Executar("INSERT INTO Obras (Empresa_obr, Cod_obr, Descr_obr) VALUES (29600, 'AC296', 'Torre 29600')")
         api.Executar("INSERT INTO Contratos (Empresa_cont, Cod_cont, Obra_cont, DtInicio_cont, DtFim_cont, Situacao_cont, Status_cont) VALUES (29600, 29600, 'AC296', '2024-01-01', '2099-12-31', 0, 1)")
-        api.Executar("INSERT INTO ItensContrato (Empresa_itens, Contrato_itens, Item_itens, Serv_itens, Qtde_itens, Preco_itens) VALUES (29600, 29600, 1, 'S2960', 100, 50)")
+        api.Executar("INSERT INTO ItensContrato (Empresa_itens, Contrato_itens, Item_itens, Serv_itens, Descr_itens, Qtde_itens, Preco_itens, TipoServMat_Itens) VALUES " &
+            "(29600, 29600, 1, 'S2960', 'Alvenaria', 100, 50, 0), (29600, 29600, 2, 'M1350', 'Bloco', 100, 5, 1)")
+        api.Executar("INSERT INTO ItensContratoVinculo (Num_icv, Empresa_icv, Contrato_icv, ItemMat_icv, ItemServ_icv) VALUES (13500, 29600, 29600, 2, 1)")
         api.Executar("INSERT INTO AcompExecContrato (Empresa_aec, Contrato_aec, Cod_aec, Item_aec, Serv_aec, Qtde_aec, Porc_aec, Status_aec, DtInicio_aec, DtFim_aec, DtCriacao_aec, Usuario_aec, CodGeral_aec) VALUES " &
-            "(29600, 29600, 1, 1, 'S2960', 5, 5, 0, '2024-03-01', '2024-03-02', '2024-03-02', 'ROSA', 1), (29600, 29600, 2, 1, 'S2960', 7, 7, 0, '2024-03-03', '2024-03-04', '2024-03-04', 'ROSA', 2)")
+            "(29600, 29600, 1, 1, 'S2960', 5, 5, 0, '2024-03-01', '2024-03-02', '2024-03-02', 'ROSA', 1), (29600, 29600, 2, 1, 'S2960', 7, 7, 0, '2024-03-03', '2024-03-04', '2024-03-04', 'ROSA', 2), " &
+            "(29600, 29600, 3, 2, 'M1350', 20, 100, 1, '2024-03-01', '2024-03-02', '2024-03-02', 'ROSA', 3)")
+        api.Executar("INSERT INTO ItensContratoVinculoAcomp (NumIcv_icva, Empresa_icva, Contrato_icva, CodAec_icva, QtdeAplic_icva, CodMatAec_icva) VALUES (13500, 29600, 29600, 1, 5, 3)")
         api.Executar("INSERT INTO NumControl (Chave_Nc, UltimoNum_Nc) VALUES ('29600-ACOMPCONTRATO-29600', 2)")
 
         Dim corpo = "{""acomp"":{""Cod_aec"":1,""CodGeral_aec"":1,""QtdeAcomp_aec"":8,""TipoTotalizacao_aec"":1,""Empresa_aec"":29600,""Contrato_aec"":29600,""Item_aec"":1,""Serv_aec"":""S2960""," &
@@ -396,8 +402,9 @@ Public Class AcompContratosTests
         Assert.Equal("8 8 2024-03-05 ROSA 2024-03-02 1", api.Executar("SELECT CAST(CAST(Qtde_aec AS INT) AS VARCHAR) + ' ' + CAST(CAST(Porc_aec AS INT) AS VARCHAR) + ' ' + CONVERT(VARCHAR(10), DtInicio_aec, 120) + ' ' + " &
             "Usuario_aec + ' ' + CONVERT(VARCHAR(10), DtCriacao_aec, 120) + ' ' + CAST(CodGeral_aec AS VARCHAR) FROM AcompExecContrato WHERE Empresa_aec = 29600 AND Contrato_aec = 29600 AND Cod_aec = 1"))
         Assert.Equal(7.0, CDbl(api.Executar("SELECT Qtde_aec FROM AcompExecContrato WHERE Empresa_aec = 29600 AND Contrato_aec = 29600 AND Cod_aec = 2")))
-        Assert.Equal(2, CInt(api.Executar("SELECT COUNT(*) FROM AcompExecContrato WHERE Empresa_aec = 29600 AND Contrato_aec = 29600")))
+        Assert.Equal(3, CInt(api.Executar("SELECT COUNT(*) FROM AcompExecContrato WHERE Empresa_aec = 29600 AND Contrato_aec = 29600")))
         Assert.Equal(2, CInt(api.Executar("SELECT UltimoNum_Nc FROM NumControl WHERE Chave_Nc = '29600-ACOMPCONTRATO-29600'")))
+        Assert.Equal(0, CInt(api.Executar("SELECT COUNT(*) FROM ItensContratoVinculoAcomp WHERE Empresa_icva = 29600")))
     End Sub
 
     ''' <summary>
@@ -450,32 +457,5 @@ Public Class AcompContratosTests
         Assert.Equal("Não é possível eliminar o acompanhamento 1, pois o Mês Pl. '03/2024' já foi fechado.", resposta.Value(Of String)("MensValidacao"))
         Assert.True(excluir(2, "2024-04-01").Value(Of Boolean)("AcompValido"))
         Assert.Equal("1", CStr(api.Executar("SELECT CAST(Cod_aec AS VARCHAR(5)) FROM AcompExecContrato WHERE Empresa_aec = 13470")))
-    End Sub
-
-    ''' <summary>
-    ''' A service follow-up changed under its code clears the material applications it had (ItensContratoVinculoAcomp), as the
-    ''' list save does with the bulletin the route builds for it: no application is left of the quantity it no longer has.
-    ''' </summary>
-    <Fact>
-    Public Sub AcompanhamentoDeServicoAlteradoLimpaOsMateriaisQueAplicava()
-        api.Permitir("OBACCONT")
-        api.Permitir("OBACSERV")
-        api.Executar("INSERT INTO Empresas (Codigo_emp, Desc_emp) VALUES (13500, 'Empresa 13500')")
-        api.Executar("INSERT INTO Obras (Empresa_obr, Cod_obr, Descr_obr) VALUES (13500, 'AC1350', 'Torre 13500')")
-        api.Executar("INSERT INTO Contratos (Empresa_cont, Cod_cont, Obra_cont, DtInicio_cont, DtFim_cont, Situacao_cont, Status_cont) VALUES (13500, 13500, 'AC1350', '2024-01-01', '2099-12-31', 0, 1)")
-        api.Executar("INSERT INTO ItensContrato (Empresa_itens, Contrato_itens, Item_itens, Serv_itens, Descr_itens, Qtde_itens, Preco_itens, TipoServMat_Itens) VALUES " &
-            "(13500, 13500, 1, 'S1350', 'Alvenaria', 100, 50, 0), (13500, 13500, 2, 'M1350', 'Bloco', 100, 5, 1)")
-        api.Executar("INSERT INTO ItensContratoVinculo (Num_icv, Empresa_icv, Contrato_icv, ItemMat_icv, ItemServ_icv) VALUES (13500, 13500, 13500, 2, 1)")
-        api.Executar("INSERT INTO AcompExecContrato (Empresa_aec, Contrato_aec, Cod_aec, Item_aec, Serv_aec, Sequencia_aec, CodItem_aec, Qtde_aec, Porc_aec, Status_aec, DtInicio_aec, DtFim_aec, DtCriacao_aec, Usuario_aec, CodGeral_aec) VALUES " &
-            "(13500, 13500, 1, 1, 'S1350', '', '', 10, 10, 0, '2024-03-01', '2024-03-02', '2024-03-02', 'ROSA', 1), (13500, 13500, 2, 2, 'M1350', '', '', 20, 100, 1, '2024-03-01', '2024-03-02', '2024-03-02', 'ROSA', 2)")
-        api.Executar("INSERT INTO ItensContratoVinculoAcomp (NumIcv_icva, Empresa_icva, Contrato_icva, CodAec_icva, QtdeAplic_icva, CodMatAec_icva) VALUES (13500, 13500, 13500, 1, 5, 2)")
-
-        Dim corpo = "{""acomp"":{""Cod_aec"":1,""CodGeral_aec"":1,""QtdeAcomp_aec"":4,""TipoTotalizacao_aec"":1,""Empresa_aec"":13500,""Contrato_aec"":13500,""Item_aec"":1,""Serv_aec"":""S1350""," &
-            """Sequencia_aec"":"""",""CodItem_aec"":"""",""Porc_aec"":4,""DtInicio_aec"":""2024-03-04"",""DtFim_aec"":""2024-03-05"",""Status_aec"":0,""Obs_aec"":"""",""Etapa_aec"":""""}," &
-            """casadec_contrato"":{""Qtde"":2,""Preco"":2,""Total"":2},""casadec_geral"":{""Qtde"":2,""Preco"":2,""Total"":2},""obra"":""AC1350"",""empresa_ativa"":13500}"
-        Dim resposta = JObject.Parse(api.Postar("AcompContratos/GravarAcompanhamento", corpo))
-
-        Assert.True(resposta.Value(Of Boolean)("AcompValido"), resposta.ToString())
-        Assert.Equal("4 0", api.Executar("SELECT CAST((SELECT Qtde_aec FROM AcompExecContrato WHERE Empresa_aec = 13500 AND Cod_aec = 1) AS VARCHAR) + ' ' + CAST((SELECT COUNT(*) FROM ItensContratoVinculoAcomp WHERE Empresa_icva = 13500) AS VARCHAR)"))
     End Sub
 End Class
