@@ -649,35 +649,22 @@ Public Class PessoasTests
 
     ''' <summary>
     ''' A person's bank account is deleted by a user with the delete right in GEBCOPES, the program the route's siblings on
-    ''' the same accounts check, and none in GECCOR.
+    ''' the same accounts check, and none in GECCOR; the delete takes out the bank data of the payment installments paid to
+    ''' that account alone: an installment paid to the same account number at another branch of the bank keeps its bank data.
     ''' </summary>
     <Fact>
     Public Sub ContaBancariaExcluidaComDireitoDeExclusaoEmGEBCOPES()
         api.Permitir("GEBCOPES")
         api.Executar("INSERT INTO Pessoas (Cod_pes, Nome_pes, Tipo_pes) VALUES (72000, 'Rui Paz', 0)")
         api.Executar("INSERT INTO Bancos (Numero_banco, Nome_banco) SELECT 9972, 'Banco 9972' WHERE NOT EXISTS (SELECT 1 FROM Bancos WHERE Numero_banco = 9972)")
-        api.Executar("INSERT INTO PesBanco (Pes_pcb, Banco_pcb, Agencia_pcb, Conta_pcb, Padrao_pcb, NomeAg_pcb, TipoConta_pcb, DebitoAutomatico_pcb) VALUES (72000, 9972, '0001', '7200-0', 0, 'Centro', 0, 0)")
+        api.Executar("INSERT INTO PesBanco (Pes_pcb, Banco_pcb, Agencia_pcb, Conta_pcb, Padrao_pcb, NomeAg_pcb, TipoConta_pcb, DebitoAutomatico_pcb) VALUES " &
+                     "(72000, 9972, '0001', '7200-0', 0, 'Centro', 0, 0), (72000, 9972, '0002', '7200-0', 1, 'Norte', 0, 0)")
+        api.Executar("INSERT INTO DadosBancarioParcProc (Empresa_dbp, Obra_dbp, NumProc_dbp, NumParcProc_dbp, CodPessoa_dbp, Banco_dbp, Agencia_dbp, Conta_dbp) VALUES " &
+                     "(15511, 'H5511', 15511, 1, 72000, 9972, '0001', '7200-0'), (15511, 'H5511', 15511, 2, 72000, 9972, '0002', '7200-0')")
 
         Assert.Contains("Deletado com sucesso!", api.Postar("Pessoas/ExcluirBancoEContaPorChave", "{""codigoPessoa"":72000,""banco"":9972,""agencia"":""0001"",""conta"":""7200-0""}"))
-        Assert.Equal(0, CInt(api.Executar("SELECT COUNT(*) FROM PesBanco WHERE Pes_pcb = 72000")))
-    End Sub
-
-    ''' <summary>
-    ''' Deleting a person's bank account takes out the bank data of the payment installments paid to that account alone: an
-    ''' installment paid to the same account number at another branch of the bank keeps its bank data.
-    ''' </summary>
-    <Fact>
-    Public Sub ContaBancariaExcluidaLevaSoOsDadosDasParcelasDaSuaAgencia()
-        api.Permitir("GEBCOPES")
-        api.Executar("INSERT INTO Pessoas (Cod_pes, Nome_pes, Tipo_pes) VALUES (15511, 'Ivo 15511', 0)")
-        api.Executar("INSERT INTO Bancos (Numero_banco, Nome_banco) SELECT 9955, 'Banco 9955' WHERE NOT EXISTS (SELECT 1 FROM Bancos WHERE Numero_banco = 9955)")
-        api.Executar("INSERT INTO PesBanco (Pes_pcb, Banco_pcb, Agencia_pcb, Conta_pcb, Padrao_pcb, NomeAg_pcb, TipoConta_pcb, DebitoAutomatico_pcb) VALUES " &
-                     "(15511, 9955, '0001', '1551-1', 0, 'Centro', 0, 0), (15511, 9955, '0002', '1551-1', 1, 'Norte', 0, 0)")
-        api.Executar("INSERT INTO DadosBancarioParcProc (Empresa_dbp, Obra_dbp, NumProc_dbp, NumParcProc_dbp, CodPessoa_dbp, Banco_dbp, Agencia_dbp, Conta_dbp) VALUES " &
-                     "(15511, 'H5511', 15511, 1, 15511, 9955, '0001', '1551-1'), (15511, 'H5511', 15511, 2, 15511, 9955, '0002', '1551-1')")
-
-        Assert.Contains("Deletado com sucesso!", api.Postar("Pessoas/ExcluirBancoEContaPorChave", "{""codigoPessoa"":15511,""banco"":9955,""agencia"":""0001"",""conta"":""1551-1""}"))
-        Assert.Equal("2 0002", api.Executar("SELECT CAST(NumParcProc_dbp AS VARCHAR) + ' ' + Agencia_dbp FROM DadosBancarioParcProc WHERE CodPessoa_dbp = 15511"))
+        Assert.Equal(0, CInt(api.Executar("SELECT COUNT(*) FROM PesBanco WHERE Pes_pcb = 72000 AND Agencia_pcb = '0001'")))
+        Assert.Equal("2 0002", api.Executar("SELECT CAST(NumParcProc_dbp AS VARCHAR) + ' ' + Agencia_dbp FROM DadosBancarioParcProc WHERE CodPessoa_dbp = 72000"))
     End Sub
 
     ''' <summary>The rows of the first table of the DataSet a route answers, its leading row of column types left out.</summary>
