@@ -132,12 +132,12 @@ Partial Public Class GerProcessoPagamento
 
             resultado = VerificaAprovacao(codEmpresa, codObra, numeroProcesso, numeroParcela)
 
-            If resultado.Sucesso = False Then
+            If resultado.Sucesso = False OrElse aprovarProcesso <> StatusAprovacaoProcesso.Sim Then
                 resultado = New ResultadoExecucao
                 resultado = ExecutarValidacaoAprovacaoProcesso(codEmpresa, codObra, numeroProcesso, numeroParcela, tipoProcesso, aprovarProcesso, loginUsuario, "", True)
             Else
                 resultado.Mensagem = "O processo selecionado já foi aprovado."
-                resultado.Sucesso = (aprovarProcesso <> StatusAprovacaoProcesso.Sim)
+                resultado.Sucesso = False
             End If
 
             Return resultado

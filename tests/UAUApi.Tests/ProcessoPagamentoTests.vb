@@ -383,6 +383,28 @@ Public Class ProcessoPagamentoTests
         Assert.Equal("1 1", api.Executar("SELECT CAST((SELECT COUNT(*) FROM AprovEmissao WHERE Empresa_apv = 26100) AS VARCHAR) + ' ' + CAST(ConfEmissao_Proc AS VARCHAR) FROM Parc_Proc WHERE Empresa_proc = 26100"))
     End Sub
 
+    ''' <summary>
+    ''' The approval of an installment approved and then paid is not taken back: the take-back is refused as paid, as for
+    ''' an installment not yet approved, and the installment keeps its approval and stays approved for emission.
+    ''' </summary>
+    <Fact>
+    Public Sub AprovacaoDeParcelaPagaNaoEDesfeita()
+        PermitirAprovar("ANA")
+        api.Executar("INSERT INTO Empresas (Codigo_emp, Desc_emp) VALUES (3500, 'Empresa 3500')")
+        api.Executar("INSERT INTO Obras (Empresa_obr, Cod_obr, Descr_obr, Status_obr) VALUES (3500, '35010', 'Torre', 0)")
+        api.Executar("INSERT INTO Dados_Proc (Empresa_proc, Obra_Proc, Num_Proc, TipoDoc_Proc, Contrato_Proc) VALUES (3500, '35010', 1, 1, 0)")
+        api.Executar("INSERT INTO Parc_Proc (Empresa_proc, Obra_Proc, Num_Proc, NumParc_Proc, StatusParc_proc, ValorParc_Proc, AcrescParc_Proc, DescParc_Proc, ConfEmissao_Proc, UsrConfEmiss_Proc) VALUES (3500, '35010', 1, 1, 2, 1000, 0, 0, 1, 'ANA')")
+        api.Executar("INSERT INTO AprovEmissao (Empresa_apv, NumProc_apv, NumParc_apv, Obra_apv, Quem_apv, DataAprov_apv) VALUES (3500, 1, 1, '35010', 'ANA', '2024-06-10')")
+
+        Dim resposta = api.Cliente.PostAsync("api/v1/ProcessoPagamento/AprovarProcesso", New StringContent(
+            "{""cod_empresa"":3500,""cod_obra"":""35010"",""numero_processo"":""1"",""numero_parcela"":""1"",""tipo_processo"":0,""aprovaro_processo"":0,""login_usuario"":""ANA""}",
+            Text.Encoding.UTF8, "application/json")).Result
+
+        Assert.Equal(Net.HttpStatusCode.BadRequest, resposta.StatusCode)
+        Assert.Equal("O processo: 1 da empresa: 3500 obra: 35010 selecionado já está pago ou enviado ao banco. Não é possível alterar a aprovação.", resposta.Content.ReadAsStringAsync().Result)
+        Assert.Equal("1 1", api.Executar("SELECT CAST((SELECT COUNT(*) FROM AprovEmissao WHERE Empresa_apv = 3500 AND Obra_apv = '35010') AS VARCHAR) + ' ' + CAST(ConfEmissao_Proc AS VARCHAR) FROM Parc_Proc WHERE Empresa_proc = 3500 AND Obra_Proc = '35010'"))
+    End Sub
+
     ''' <summary>An installment's emission approvals are those of its own process and installment, each with who approved it, told as emission.</summary>
     <Fact>
     Public Sub AprovacoesDaEmissaoSaoDaPropriaParcela()
