@@ -155,7 +155,7 @@ namespace Talledex.UAU.Geral.AppService.DocumentosDigitais.AssineOnline
         /// Executa uma requisição no banco de dados para atualizar o status do envelope
         /// </summary>
         /// <param name="numExterno">String > número externo do Envelope</param>
-        /// <param name="status">Status do Envelope</param>
+        /// <param name="status">Status do Envelope na AssineOnline</param>
         /// <returns></returns>
         public bool AtualizarStatusEnvelopePorNumExterno(string numExterno, byte status)
         {
@@ -168,8 +168,17 @@ namespace Talledex.UAU.Geral.AppService.DocumentosDigitais.AssineOnline
                 return false;
             }
 
+            // The status comes in the service's own code, which StatusEnvelopes turns into the
+            // envelope's ("6" Concluido, "5" Recusado, "2" Cancelado); a code it does not list
+            // changes nothing, as in the other providers' status updates.
+            int valor = AssineOnLine.GetValorStatus(status.ToString());
+            if (valor < 0)
+            {
+                return true;
+            }
+
             // Only the status is changed. The other fields are saved back as they were read.
-            env.Status_env = status;
+            env.Status_env = (byte)valor;
 
             AssineOnLine.AtualizarStatusEnvelope(env);
 
