@@ -118,6 +118,15 @@ Public Class ConfigGeraisTests
         Assert.Equal(1, CInt(api.Executar("SELECT COUNT(*) FROM ConfigUsuarios WHERE Usuario_cfg = 'U31950' AND Configuracao_cfg = 'BIUAU'")))
     End Sub
 
+    ''' <summary>A user's BI sign-in sent to be deleted when none is stored is not stored: the user is left with none.</summary>
+    <Fact>
+    Public Sub AcessoAoBIExcluidoSemNenhumGravadoNaoEGuardado()
+        api.Postar("ConfigGerais/ConfigUserBIUAU", "{""UsuarioUAU"":""U38000"",""UsuarioBI"":""bia"",""SenhaBI"":""s3nh4"",""Excluir"":true}")
+
+        Assert.Equal("false", api.Postar("ConfigGerais/RetornarConfigUsuario", "{""UsuarioUAU"":""U38000""}"))
+        Assert.Equal(0, CInt(api.Executar("SELECT COUNT(*) FROM ConfigUsuarios WHERE Usuario_cfg = 'U38000' AND Configuracao_cfg = 'BIUAU'")))
+    End Sub
+
     ''' <summary>A user's failed sign-in count saved again replaces the stored one in the same row; another user's count is kept.</summary>
     <Fact>
     Public Sub TentativasDeLogonGravadasDeNovoTrocamOValor()

@@ -138,7 +138,7 @@ Namespace ConfigGerais
                 chave = configuracoes.ConsultarConfigUsuariosPorChave("BIUAU", request.UsuarioUAU)
 
                 If chave.DefaultView.EOF Then
-                    chave.Insert(config)
+                    If Not request.Excluir Then chave.Insert(config)
                 Else
                     If request.Excluir Then
                         chave.Delete(config)
