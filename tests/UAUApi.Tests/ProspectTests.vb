@@ -163,25 +163,20 @@ Public Class ProspectTests
         Assert.Equal("2", api.Executar("SELECT Num_pca FROM ProspectComentAcomp WHERE NumProsp_ppa = 70500 AND Comentario_pca = 'Segundo'"))
     End Sub
 
-    ''' <summary>A prospect's responsible history is numbered within the prospect, whatever other prospects hold.</summary>
-    <Fact>
-    Public Sub HistoricoDeResponsavelENumeradoPorProspect()
-        api.Executar("INSERT INTO ProspectHistoricoRespons (NumProsp_phr, Num_phr, CodPesRespons_phr, DataCad_phr, UsrCad_phr) VALUES (55801, 9, 55802, '2024-05-02', 'ANA')")
-        api.Postar("Prospect/DefinirResponsavel", "{""cod_responsavel"":55802,""num_prosp"":55800,""usr_cad"":""ana""}")
-        Assert.Equal("1", api.Executar("SELECT Num_phr FROM ProspectHistoricoRespons WHERE NumProsp_phr = 55800"))
-    End Sub
-
     ''' <summary>
-    ''' A responsible set on a prospect is stored on it with an open history row under the user in capitals (both read
-    ''' back); the history row is then closed with a note.
+    ''' A responsible set on a prospect is stored on it with an open history row under the user in capitals, numbered
+    ''' within the prospect (its first is 1, whatever other prospects hold) (both read back); the history row is then
+    ''' closed with a note.
     ''' </summary>
     <Fact>
     Public Sub ResponsavelDefinidoGeraHistoricoQueEAlterado()
         api.Executar("INSERT INTO Prospect (Num_ppt, Nome_ppt, Tipo_ppt, DataCad_ppt, UsrCad_ppt) VALUES (10082, 'Noé Vilar', 0, '2024-05-02', 'ANA')")
+        api.Executar("INSERT INTO ProspectHistoricoRespons (NumProsp_phr, Num_phr, CodPesRespons_phr, DataCad_phr, UsrCad_phr) VALUES (55801, 9, 55802, '2024-05-02', 'ANA')")
 
         api.Postar("Prospect/DefinirResponsavel", "{""cod_responsavel"":10083,""num_prosp"":10082,""usr_cad"":""ana""}")
         Assert.Equal(10083, CInt(api.Executar("SELECT CodPesRespons_ppt FROM Prospect WHERE Num_ppt = 10082")))
         Dim numero = CInt(api.Executar("SELECT Num_phr FROM ProspectHistoricoRespons WHERE NumProsp_phr = 10082 AND CodPesRespons_phr = 10083 AND UsrCad_phr = 'ANA' AND DataFim_phr IS NULL"))
+        Assert.Equal(1, numero)
         Assert.Equal("10083", api.Postar("Prospect/RetornarResponsavelProspect", "{""cod_prospect"":10082}"))
         Assert.Equal({numero}, CType(JArray.Parse(api.Postar("Prospect/ConsultarHistoricoResponsPorProspect", "{""num_prosp"":10082,""codpes_respons"":10083}"))(0), JObject)("ProspectHistoricoRespons").Skip(1).Select(Function(h) CInt(h("Num_phr"))))
 
