@@ -6,38 +6,26 @@ Public Class DocumentosDigitaisTests
         Me.api = api
     End Sub
 
-    ''' <summary>The signing service's workflow number finds the envelope of its latest integration, whose status becomes the one sent (its 6, concluded, is the envelope's 2); a workflow of no envelope is refused.</summary>
+    ''' <summary>
+    ''' The signing service's workflow number finds the envelope of its latest integration, whose status becomes the one sent,
+    ''' in the envelope's own code: the service's 6 (concluded) makes it 2, its 2 (cancelled) makes it 4, and a code with no
+    ''' envelope status leaves it as it was; a workflow of no envelope is refused.
+    ''' </summary>
     <Fact>
     Public Sub StatusDoWorkflowVaiParaOEnvelope()
         api.Executar("INSERT INTO Integracao (Nome_int, Descr_int, DataCad_int, Ativo_int) VALUES ('AssineOnLine', 'Assinatura 7000', '2099-07-07', 1)")
         Dim integracao = CInt(api.Executar("SELECT Num_int FROM Integracao WHERE Descr_int = 'Assinatura 7000'"))
-        api.Executar($"INSERT INTO Envelopes (NumInt_env, NumExterno_env, Descricao_env, Status_env, UsrCad_env, DataCad_env, DataAlt_env) VALUES ({integracao}, '7000', 'Contrato 7000', 0, 'U7000', '2024-07-01', '2024-07-01'), ({integracao + 1}, '7000', 'Outra 7000', 0, 'U7000', '2024-07-01', '2024-07-01')")
+        api.Executar($"INSERT INTO Envelopes (NumInt_env, NumExterno_env, Descricao_env, Status_env, UsrCad_env, DataCad_env, DataAlt_env) VALUES ({integracao}, '7000', 'Contrato 7000', 0, 'U7000', '2024-07-01', '2024-07-01'), ({integracao + 1}, '7000', 'Outra 7000', 0, 'U7000', '2024-07-01', '2024-07-01'), " &
+            $"({integracao}, '33011', 'Contrato 33011', 1, 'U7000', '2024-07-01', '2024-07-01'), ({integracao}, '33012', 'Contrato 33012', 1, 'U7000', '2024-07-01', '2024-07-01')")
 
-        api.Postar("DocumentosDigitais/AssineOnlineUpdateStatus", "{""idworkflow"":7000,""lastStatus"":0,""actualStatus"":6}")
-
-        Assert.Equal({"Contrato 7000 2", "Outra 7000 0"}, From descricao In {"Contrato 7000", "Outra 7000"}
-                                                            Select $"{descricao} {api.Executar($"SELECT Status_env FROM Envelopes WHERE Descricao_env = '{descricao}'")}")
-        Dim semEnvelope = api.Cliente.PostAsync("api/v1/DocumentosDigitais/AssineOnlineUpdateStatus", New StringContent("{""idworkflow"":30811,""lastStatus"":0,""actualStatus"":2}", Text.Encoding.UTF8, "application/json")).Result
-        Assert.Contains("não foi encontrado", semEnvelope.Content.ReadAsStringAsync().Result)
-    End Sub
-
-    ''' <summary>
-    ''' The signing service sends a workflow's status in its own code, which the envelope keeps in its own: the service's 6
-    ''' (concluded) makes it 2, its 2 (cancelled) makes it 4, and a code with no envelope status leaves it as it was.
-    ''' </summary>
-    <Fact>
-    Public Sub StatusDoWorkflowGravaOCodigoDoEnvelope()
-        api.Executar("INSERT INTO Integracao (Nome_int, Descr_int, DataCad_int, Ativo_int) SELECT 'AssineOnLine', 'Assinatura 33010', '2000-01-02', 1 WHERE NOT EXISTS (SELECT 1 FROM Integracao WHERE Nome_int = 'AssineOnLine')")
-        Dim integracao = CInt(api.Executar("SELECT Num_int FROM Integracao WHERE Nome_int = 'AssineOnLine' AND DataCad_int = (SELECT MAX(DataCad_int) FROM Integracao WHERE Nome_int = 'AssineOnLine')"))
-        api.Executar($"INSERT INTO Envelopes (NumInt_env, NumExterno_env, Descricao_env, Status_env, UsrCad_env, DataCad_env, DataAlt_env) VALUES ({integracao}, '33010', 'Contrato 33010', 1, 'U33010', '2024-07-01', '2024-07-01'), " &
-            $"({integracao}, '33011', 'Contrato 33011', 1, 'U33010', '2024-07-01', '2024-07-01'), ({integracao}, '33012', 'Contrato 33012', 1, 'U33010', '2024-07-01', '2024-07-01')")
-
-        For Each workflow In {"33010,""lastStatus"":1,""actualStatus"":6", "33011,""lastStatus"":1,""actualStatus"":2", "33012,""lastStatus"":1,""actualStatus"":3"}
+        For Each workflow In {"7000,""lastStatus"":0,""actualStatus"":6", "33011,""lastStatus"":1,""actualStatus"":2", "33012,""lastStatus"":1,""actualStatus"":3"}
             api.Postar("DocumentosDigitais/AssineOnlineUpdateStatus", "{""idworkflow"":" & workflow & "}")
         Next
 
-        Assert.Equal({"33010 2", "33011 4", "33012 1"}, From numero In {"33010", "33011", "33012"}
-                                                       Select $"{numero} {api.Executar($"SELECT Status_env FROM Envelopes WHERE NumExterno_env = '{numero}'")}")
+        Assert.Equal({"Contrato 7000 2", "Outra 7000 0", "Contrato 33011 4", "Contrato 33012 1"}, From descricao In {"Contrato 7000", "Outra 7000", "Contrato 33011", "Contrato 33012"}
+                                                                                              Select $"{descricao} {api.Executar($"SELECT Status_env FROM Envelopes WHERE Descricao_env = '{descricao}'")}")
+        Dim semEnvelope = api.Cliente.PostAsync("api/v1/DocumentosDigitais/AssineOnlineUpdateStatus", New StringContent("{""idworkflow"":30811,""lastStatus"":0,""actualStatus"":2}", Text.Encoding.UTF8, "application/json")).Result
+        Assert.Contains("não foi encontrado", semEnvelope.Content.ReadAsStringAsync().Result)
     End Sub
 
     ''' <summary>DocuSign's notice of a completed envelope sets the envelope of that external number, and the signer it names (e-mail in any case), as completed; another signer stays as it was. A notice of an envelope it doesn't know is refused.</summary>
