@@ -150,7 +150,7 @@ Public Class AcompContratosTests
         Assert.Contains("o contrato 14008 não está aprovado", naoAprovado.Value(Of String)("MensValidacao"))
     End Sub
 
-    ''' <summary>A user's open service follow-ups: ConsultarEmpresaObrasAcompanhamentoExecucao lists the works the user reaches that have open follow-ups, ExportarServicosPorEmpresaObraUsuario the open follow-ups of one of them with the contract's supplier and value; BuscarEmpresas, BuscarObras and BuscarDadosEmObras list the companies and the active works the user reaches (the last one leaving out managerial works when asked), BuscarObraFiscal answers a work's fiscal work.</summary>
+    ''' <summary>A user's open service follow-ups: ConsultarEmpresaObrasAcompanhamentoExecucao lists the works the user reaches that have open follow-ups, ExportarServicosPorEmpresaObraUsuario the open follow-ups of one of them with the contract's supplier (empty for a contract with no linked person) and value; BuscarEmpresas, BuscarObras and BuscarDadosEmObras list the companies and the active works the user reaches (the last one leaving out managerial works when asked), BuscarObraFiscal answers a work's fiscal work.</summary>
     <Fact>
     Public Sub ServicosAbertosDoUsuario()
         api.Executar("INSERT INTO Empresas (Codigo_emp, Desc_emp) VALUES (14006, 'Empresa 14006')")
@@ -158,35 +158,21 @@ Public Class AcompContratosTests
             "(14006, 'W14G', 'Obra gerencial', 0, 5, NULL), (14006, 'W14X', 'Obra encerrada', 1, 0, NULL)")
         api.Executar("INSERT INTO ObrUsr (Usr_uo, Emp_uo, Obr_uo) VALUES ('ac14usr', 14006, 'W14'), ('ac14usr', 14006, 'W14G'), ('ac14usr', 14006, 'W14X')")
         api.Executar("INSERT INTO Pessoas (Cod_pes, Nome_pes) VALUES (14006, 'Empreiteira 14006')")
-        api.Executar("INSERT INTO Contratos (Empresa_cont, Cod_cont, Obra_cont, Situacao_cont, Status_cont, CodPes_cont, Objeto_cont) VALUES (14006, 14009, 'W14', 0, 1, 14006, 'Pintura'), (14006, 14010, 'W14B', 0, 1, 14006, 'Piso')")
-        api.Executar("INSERT INTO ItensContrato (Empresa_itens, Contrato_itens, Item_itens, Serv_itens, Qtde_itens, Preco_itens, TipoServMat_Itens) VALUES (14006, 14009, 1, 'S14P', 100, 20, 0), (14006, 14010, 1, 'S14Q', 100, 20, 0)")
+        api.Executar("INSERT INTO Contratos (Empresa_cont, Cod_cont, Obra_cont, Situacao_cont, Status_cont, CodPes_cont, Objeto_cont) VALUES (14006, 14009, 'W14', 0, 1, 14006, 'Pintura'), (14006, 14010, 'W14B', 0, 1, 14006, 'Piso'), (14006, 55200, 'W14', 0, 1, NULL, 'Pintura')")
+        api.Executar("INSERT INTO ItensContrato (Empresa_itens, Contrato_itens, Item_itens, Serv_itens, Qtde_itens, Preco_itens, TipoServMat_Itens) VALUES (14006, 14009, 1, 'S14P', 100, 20, 0), (14006, 14010, 1, 'S14Q', 100, 20, 0), (14006, 55200, 1, 'S55P', 10, 20, 0)")
         api.Executar("INSERT INTO AcompExecContrato (Empresa_aec, Contrato_aec, Cod_aec, Item_aec, Serv_aec, CodItem_aec, Sequencia_aec, Qtde_aec, Porc_aec, Status_aec) VALUES " &
-            "(14006, 14009, 1, 1, 'S14P', '', '0', 5, 5, 0), (14006, 14009, 2, 1, 'S14P', '', '0', 3, 3, 1), (14006, 14010, 1, 1, 'S14Q', '', '0', 4, 4, 0)")
+            "(14006, 14009, 1, 1, 'S14P', '', '0', 5, 5, 0), (14006, 14009, 2, 1, 'S14P', '', '0', 3, 3, 1), (14006, 14010, 1, 1, 'S14Q', '', '0', 4, 4, 0), (14006, 55200, 1, 1, 'S55P', '', '0', 5, 5, 0)")
 
         Dim obras = JArray.Parse(api.Postar("AcompContratos/ConsultarEmpresaObrasAcompanhamentoExecucao", "{""usuario"":""ac14usr""}"))
         Assert.Equal("14006 W14 Obra com acesso", String.Join("|", obras.Select(Function(l) $"{l("Empresa_aec")} {l("Cod_obr")} {l("Descr_obr")}")))
         Dim servicos = JArray.Parse(api.Postar("AcompContratos/ExportarServicosPorEmpresaObraUsuario", "{""codigo_empresa"":14006,""codigo_obra"":""W14"",""usuario"":""ac14usr""}"))
-        Assert.Equal("14009 1 S14P Empreiteira 14006 100", String.Join("|", servicos.Select(Function(l) $"{l("Contrato_aec")} {l("Cod_aec")} {l("Serv_aec")} {l("Nome_pes")} {CDbl(l("ValorTotal"))}")))
+        Assert.Equal("14009 1 S14P [Empreiteira 14006] 100|55200 1 S55P [] 100", String.Join("|", servicos.Select(Function(l) $"{l("Contrato_aec")} {l("Cod_aec")} {l("Serv_aec")} [{l("Nome_pes")}] {CDbl(l("ValorTotal"))}").OrderBy(Function(l) l)))
 
         Dim tabela = Function(rota As String, corpo As String, campo As String) String.Join("|", CType(JArray.Parse(api.Postar("AcompContratos/" & rota, corpo))(0).First, JProperty).Value.Skip(1).Select(Function(l) CStr(l(campo))))
         Assert.Equal("14006", tabela("BuscarEmpresas", "{""usr"":""ac14usr""}", "Codigo_emp"))
         Assert.Equal("W14|W14G", tabela("BuscarObras", "{""usr"":""ac14usr"",""r_emp"":14006}", "Cod_obr"))
         Assert.Equal("W14", tabela("BuscarDadosEmObras", "{""usr"":""ac14usr"",""r_emp"":14006,""campos_retorno"":""Obras.Cod_obr, Obras.Descr_obr"",""filtraobr_ger"":true}", "Cod_obr"))
         Assert.Equal("""F14""", api.Postar("AcompContratos/BuscarObraFiscal", "{""r_emp"":14006,""obra"":""W14""}"))
-    End Sub
-
-    ''' <summary>An open follow-up of a contract with no linked person is listed, its supplier name empty.</summary>
-    <Fact>
-    Public Sub ServicoAbertoDeContratoSemPessoa()
-        api.Executar("INSERT INTO Empresas (Codigo_emp, Desc_emp) SELECT 32756, 'Empresa 32756' WHERE NOT EXISTS (SELECT 1 FROM Empresas WHERE Codigo_emp = 32756)")
-        api.Executar("INSERT INTO Obras (Empresa_obr, Cod_obr, Descr_obr, Status_obr) VALUES (32756, 'H3A', 'Obra H3', 0)")
-        api.Executar("INSERT INTO ObrUsr (Usr_uo, Emp_uo, Obr_uo) VALUES ('h3usr', 32756, 'H3A')")
-        api.Executar("INSERT INTO Contratos (Empresa_cont, Cod_cont, Obra_cont, Situacao_cont, Status_cont, Objeto_cont) VALUES (32756, 55200, 'H3A', 0, 1, 'Pintura')")
-        api.Executar("INSERT INTO ItensContrato (Empresa_itens, Contrato_itens, Item_itens, Serv_itens, Qtde_itens, Preco_itens, TipoServMat_Itens) VALUES (32756, 55200, 1, 'S55P', 10, 20, 0)")
-        api.Executar("INSERT INTO AcompExecContrato (Empresa_aec, Contrato_aec, Cod_aec, Item_aec, Serv_aec, CodItem_aec, Sequencia_aec, Qtde_aec, Porc_aec, Status_aec) VALUES (32756, 55200, 1, 1, 'S55P', '', '0', 5, 5, 0)")
-
-        Dim servicos = JArray.Parse(api.Postar("AcompContratos/ExportarServicosPorEmpresaObraUsuario", "{""codigo_empresa"":32756,""codigo_obra"":""H3A"",""usuario"":""h3usr""}"))
-        Assert.Equal("55200 S55P []", String.Join("|", servicos.Select(Function(l) $"{l("Contrato_aec")} {l("Serv_aec")} [{l("Nome_pes")}]")))
     End Sub
 
     ''' <summary>
