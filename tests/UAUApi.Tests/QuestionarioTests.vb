@@ -77,12 +77,12 @@ Public Class QuestionarioTests
         Assert.Equal("Importado BIA", api.Executar("SELECT Obs_qtp + ' ' + UsrResp_qtp FROM QuestionarioPocket WHERE NumForm_qtp = 11123 AND Identificador_qtp = 'P11123'"))
     End Sub
 
-    ''' <summary>A questionnaire sent from the mobile app is saved new with its user and each answer with its weight.</summary>
+    ''' <summary>A questionnaire sent from the mobile app is saved new with its user and each answer with its weight; RetornarQuestionario reads it back with its form's question and the option answered, with its weight.</summary>
     <Fact>
     Public Sub QuestionarioDoAplicativoGravadoComSuasRespostas()
         api.Executar("INSERT INTO Formulario (Num_Form, Descr_Form, AtInat_form, RespObrigat_Form, Anexos_Form) VALUES (11124, 'Vistoria', 0, 0, 0)")
         api.Executar("INSERT INTO PergFormulario (Num_PergForm, NumForm_PergForm, Descr_PergForm, TipoResp_PergForm, TipoObjeto_PergForm, NumColunas_PergForm, Ordem_PergForm) VALUES (1, 11124, 'Limpeza', 0, 0, 1, 1)")
-        api.Executar("INSERT INTO ValoresResp (Num_ValResp, NumForm_ValResp, NumPerg_ValResp, Resp_ValResp, ComObs_ValResp, Ordem_ValResp, ObsObrigatorio_ValResp, Peso_ValResp, Anexos_ValResp) VALUES (1, 11124, 1, 'Boa', 0, 1, 0, 2, 0)")
+        api.Executar("INSERT INTO ValoresResp (Num_ValResp, NumForm_ValResp, NumPerg_ValResp, Resp_ValResp, ComObs_ValResp, Ordem_ValResp, ObsObrigatorio_ValResp, Peso_ValResp, Anexos_ValResp) VALUES (1, 11124, 1, 'Boa', 0, 1, 0, 2, 0), (2, 11124, 1, 'Ruim', 0, 2, 0, 0, 0)")
         Dim questionario = JsonConvert.SerializeObject(New With {.Identificador = "Q11124", .NumeroFormulario = 11124, .DataAplicacao = "2024-05-02", .Usuario = "ANA",
             .Formulario = New With {.NumeroFormulario = 11124, .Perguntas = {New With {.CodigoFormulario = 11124, .NumeroPergunta = 1, .Pergunta = "Limpeza",
                 .TipoResposta = 0, .TipoObjeto = 0, .NumeroColunas = 1, .OrdemPergunta = 1, .Respostas = {New With {.CodigoFormulario = 11124, .NumeroPergunta = 1,
@@ -93,6 +93,10 @@ Public Class QuestionarioTests
         Assert.True(resposta.Value(Of Boolean)("Sucesso"), resposta.ToString())
         Assert.Equal("ANA", api.Executar("SELECT UsrCad_Quest FROM Questionario WHERE Identificador_Quest = 'Q11124' AND NumForm_Quest = 11124"))
         Assert.Equal(2D, CDec(api.Executar("SELECT Peso_Resp FROM RespostasQuest WHERE IdentQuest_Resp = 'Q11124' AND NumValResp_Resp = 1")))
+        Dim lido = JObject.Parse(api.Postar("Questionario/RetornarQuestionario", "{""NumeroFormulario"":11124,""Identificador"":""Q11124""}"))
+        Dim pergunta = lido("Formulario")("Perguntas").Single()
+        Assert.Equal("ANA Limpeza", $"{lido("Usuario")} {pergunta("Pergunta")}")
+        Assert.Equal({"1 2"}, pergunta("Respostas").Select(Function(r) $"{r("NumeroValorResposta")} {CDec(r("PesoResposta"))}"))
     End Sub
 
     ''' <summary>A questionnaire is told to have answers only when answers of its form and identifier are stored.</summary>
@@ -130,24 +134,6 @@ Public Class QuestionarioTests
         Assert.Equal("ANA", api.Executar("SELECT UsrCad_Quest FROM Questionario WHERE Identificador_Quest = 'Q16001' AND NumForm_Quest = 16001"))
         Assert.Equal("1 ANA Conferido", api.Executar("SELECT CAST(Aprovado_ContServ AS VARCHAR) + ' ' + UsrAlt_ContServ + ' ' + CAST(Anotacao_ContServ AS VARCHAR(20)) FROM RegistroControleServico WHERE Num_ContServ = 16001"))
         Assert.Equal("100 1", api.Executar("SELECT CAST(Porc_aec AS VARCHAR) + ' ' + CAST(Status_aec AS VARCHAR) FROM AcompExecContrato WHERE Empresa_aec = 16001"))
-    End Sub
-
-    ''' <summary>A stored questionnaire is read back with its form's question and the option answered, with its weight.</summary>
-    <Fact>
-    Public Sub QuestionarioRetornadoComPerguntaERespostaMarcada()
-        api.Executar("INSERT INTO Formulario (Num_Form, Descr_Form, AtInat_form, RespObrigat_Form, Anexos_Form) VALUES (16002, 'Entrega', 0, 0, 0)")
-        api.Executar("INSERT INTO PergFormulario (Num_PergForm, NumForm_PergForm, Descr_PergForm, TipoResp_PergForm, TipoObjeto_PergForm, NumColunas_PergForm, Ordem_PergForm) VALUES (1, 16002, 'Pintura', 0, 0, 1, 1)")
-        api.Executar("INSERT INTO ValoresResp (Num_ValResp, NumForm_ValResp, NumPerg_ValResp, Resp_ValResp, ComObs_ValResp, Ordem_ValResp, ObsObrigatorio_ValResp, Peso_ValResp, Anexos_ValResp) VALUES (1, 16002, 1, 'Boa', 0, 1, 0, 3, 0), (2, 16002, 1, 'Ruim', 0, 2, 0, 0, 0)")
-        Dim questionario = JsonConvert.SerializeObject(New With {.Identificador = "Q16002", .NumeroFormulario = 16002, .DataAplicacao = "2024-05-02", .Usuario = "BIA",
-            .Formulario = New With {.NumeroFormulario = 16002, .Perguntas = {New With {.CodigoFormulario = 16002, .NumeroPergunta = 1, .Pergunta = "Pintura",
-                .TipoResposta = 0, .TipoObjeto = 0, .NumeroColunas = 1, .OrdemPergunta = 1, .Respostas = {New With {.CodigoFormulario = 16002, .NumeroPergunta = 1,
-                    .Identificador = "Q16002", .NumeroValorResposta = 1, .NumeroResposta = 1, .PesoResposta = 3}}}}}})
-        api.Postar("Questionario/GravarQuestionarioMOB", JsonConvert.SerializeObject(New With {.Questionario = questionario, .Empresa = 0, .SeNovoQuestionario = True}))
-
-        Dim lido = JObject.Parse(api.Postar("Questionario/RetornarQuestionario", "{""NumeroFormulario"":16002,""Identificador"":""Q16002""}"))
-        Dim pergunta = lido("Formulario")("Perguntas").Single()
-        Assert.Equal("BIA Pintura", $"{lido("Usuario")} {pergunta("Pergunta")}")
-        Assert.Equal({"1 3"}, pergunta("Respostas").Select(Function(r) $"{r("NumeroValorResposta")} {CDec(r("PesoResposta"))}"))
     End Sub
 
     ''' <summary>
