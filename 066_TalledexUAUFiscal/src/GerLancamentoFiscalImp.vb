@@ -1356,11 +1356,11 @@ Public Class GerLancamentoFiscalImp
                     ' company break. This relies on the entries of one sequence being adjacent
                     ' within a company.
                     If (NumSeqAuxFisc <> lancamento.NumSequencia OrElse quebrouLancCtb) Then
-                        quebrouLancCtb = False
-                        NumSeqAuxFisc = lancamento.NumSequencia
                         ' Only types 0 and 4 get a sequence number. Other types, such as type 2,
                         ' are stored with a null NumSeq_lf.
                         If (lancamento.TipoLancamento = 0 OrElse lancamento.TipoLancamento = 4) Then
+                            quebrouLancCtb = False
+                            NumSeqAuxFisc = lancamento.NumSequencia
                             contaLancFisc = gerNumControl.GeraNumControl("NumLancFiscal", lancamento.Empresa)
                         End If
                     End If
@@ -1441,9 +1441,9 @@ Public Class GerLancamentoFiscalImp
                     Dim lancSoc As New Repositorio.LancSocietarioInfo
 
                     If NumSeqAuxFisc <> lancamento.NumSequencia OrElse quebrouLancCtb Then
-                        quebrouLancCtb = False
-                        NumSeqAuxFisc = lancamento.NumSequencia
                         If lancamento.TipoLancamento = 0 OrElse lancamento.TipoLancamento = 4 Then
+                            quebrouLancCtb = False
+                            NumSeqAuxFisc = lancamento.NumSequencia
                             contaLancFisc = gerNumControl.GeraNumControl("NumLancSocietario", lancamento.Empresa)
                         End If
                     End If

@@ -188,4 +188,28 @@ Public Class FiscalTests
         Assert.Equal("false Já foi feito o fechamento fiscal contábil 05/2024, ou algum mês posterior.", campos("sucesso") & " " & campos("mensagem").Trim())
         Assert.Equal(0, CInt(api.Executar("SELECT COUNT(*) FROM LancFiscal WHERE Empresa_lf = 24501")))
     End Sub
+
+    ''' <summary>
+    ''' Fiscal and corporate entries of 1 January whose second sequence opens with a type 2 entry before its equity pair (type 4)
+    ''' give that pair a sequence number of its own, not the number of the sequence before it.
+    ''' </summary>
+    <Fact>
+    Public Sub ParDeEquivalenciaAposAberturaNaMesmaSequenciaTemNumeroProprio()
+        api.Permitir("CLIMPDADOS")
+        api.Executar("INSERT INTO Empresas (Codigo_emp, Desc_emp) VALUES (32740, 'Contabil 32740'), (32741, 'Investida 32741')")
+        api.Executar("INSERT INTO Obras (Empresa_obr, Cod_obr, Descr_obr) VALUES (32740, 'LF370', 'Sede'), (32741, 'LF371', 'Sede')")
+        api.Executar("INSERT INTO ObrUsr (Emp_uo, Obr_uo, Usr_uo) VALUES (32740, 'LF370', ''), (32741, 'LF371', '')")
+        api.Executar("INSERT INTO MascaraGeralEmpresa (Empresa_mge, Ano_mge, NumMsc_mge) VALUES (32740, 2024, 32740)")
+        api.Executar("INSERT INTO PlanoContas (NumMsc_plc, Ano_plc, Conta_plc, ResCnt_plc, Desc_plc) VALUES (32740, 2024, '1.1.37000', '0', 'Caixa'), (32740, 2024, '2.1.37000', '0', 'Participacoes')")
+        Dim lancamento = Function(tipo As String, sequencia As Integer, tipoLanc As Integer, conta As String, acao As String, investida As String) $"<Lancamento{tipo}><Empresa>32740</Empresa><Data>2024-01-01</Data><Valor>50</Valor>" &
+            $"<Conta>{conta}</Conta><Acao>{acao}</Acao><Historico>Eq 37000</Historico><Obra>LF370</Obra><NumSequencia>{sequencia}</NumSequencia><ContaContraPartida/><TipoLancamento>{tipoLanc}</TipoLancamento>{If(tipo = "Fiscal", "<Doc/><NumCheque/><CategoriaMovimentacaoFinanceira/>", "")}{investida}</Lancamento{tipo}>"
+        Dim lancamentos = Function(tipo As String) lancamento(tipo, 1, 0, "1.1.37000", "D", "") & lancamento(tipo, 1, 0, "2.1.37000", "C", "") & lancamento(tipo, 2, 2, "1.1.37000", "D", "") &
+            lancamento(tipo, 2, 4, "1.1.37000", "D", "<EmpresaInvestida>32741</EmpresaInvestida>") & lancamento(tipo, 2, 4, "2.1.37000", "C", "<EmpresaInvestida>32741</EmpresaInvestida>")
+        Dim xml = "<Lancamentos xmlns=""http://www.erp.example"">" & lancamentos("Fiscal") & lancamentos("Societario") & "</Lancamentos>"
+
+        api.Postar("Fiscal/ImportarLancamentosContabeis", Newtonsoft.Json.JsonConvert.SerializeObject(New With {.dadoslacamentos_xml = xml}))
+
+        Assert.Equal("2 1", CStr(api.Executar("SELECT CAST(COUNT(DISTINCT NumSeq_lf) AS VARCHAR) + ' ' + CAST(COUNT(DISTINCT CASE WHEN Tipo_lf = 4 THEN NumSeq_lf END) AS VARCHAR) FROM LancFiscal WHERE Empresa_lf = 32740")))
+        Assert.Equal("2 1", CStr(api.Executar("SELECT CAST(COUNT(DISTINCT NumSeq_ls) AS VARCHAR) + ' ' + CAST(COUNT(DISTINCT CASE WHEN Tipo_ls = 4 THEN NumSeq_ls END) AS VARCHAR) FROM LancSocietario WHERE Empresa_ls = 32740")))
+    End Sub
 End Class
