@@ -267,7 +267,7 @@ Public Class AtendimentoTests
             Select(Function(l) CStr(l("Desc_pen"))).Where(Function(d) d.EndsWith(" 14500") OrElse d.EndsWith(" 14501"))))
     End Sub
 
-    ''' <summary>A client's works: ConsultarEmpreendimentosCliente lists the works where they bought and where they own a unit; ConsultarUnidadesDoEmpreendimentoCliente lists their units in one work, the bought one with its sale's number.</summary>
+    ''' <summary>A client's works: ConsultarEmpreendimentosCliente lists the works where they bought and where they own a unit; ConsultarUnidadesDoEmpreendimentoCliente lists their units in one work, the bought one with its sale's number. The owner of a company's unit is not shown the unit of the same product and number of another company (32761), nor its work.</summary>
     <Fact>
     Public Sub EmpreendimentosEUnidadesDoCliente()
         api.Executar("INSERT INTO Pessoas (Cod_pes, Nome_pes) VALUES (14004, 'Comprador 14004')")
@@ -278,31 +278,16 @@ Public Class AtendimentoTests
         api.Executar("INSERT INTO ItensVenda (Empresa_itv, Obra_Itv, NumVend_Itv, Produto_Itv, CodPerson_Itv) VALUES (14004, 'E14A', 14004, 14004, 1)")
         api.Executar("INSERT INTO VendaClientes (Empresa_cven, Obra_CVen, Num_CVen, Cliente_CVen, Tipo_cven) VALUES (14004, 'E14A', 14004, 14004, 0)")
         api.Executar("INSERT INTO UnidadeProprietario (Empresa_unp, Prod_unp, NumPer_unp, CodPes_unp) VALUES (14004, 14005, 1, 14004)")
+        api.Executar("INSERT INTO Empresas (Codigo_emp, Desc_emp) SELECT 32761, 'Empresa 32761' WHERE NOT EXISTS (SELECT 1 FROM Empresas WHERE Codigo_emp = 32761)")
+        api.Executar("INSERT INTO Obras (Empresa_obr, Cod_obr, Descr_obr) VALUES (32761, 'H62B', 'Obra H62B')")
+        api.Executar("INSERT INTO UnidadePer (Empresa_unid, Prod_unid, NumPer_unid, Obra_unid, Vendido_unid, Identificador_unid) VALUES (32761, 14005, 1, 'H62B', 0, 'SL-B')")
         Dim linhas = Function(rota As String, corpo As String, campos As String()) String.Join("|", JArray.Parse(api.Postar("Atendimento/" & rota, corpo))(0)("MyTable").Skip(1).
             Select(Function(l) String.Join(" ", campos.Select(Function(c) CStr(l(c))))).OrderBy(Function(t) t))
 
         Assert.Equal("14004|E14A Residencial A|14004|E14B Residencial B", linhas("ConsultarEmpreendimentosCliente", "{""cod_pessoa"":14004}", {"EmpObra", "Descr_obr"}))
         Assert.Equal("AP-101 14004", linhas("ConsultarUnidadesDoEmpreendimentoCliente", "{""cod_pessoa"":14004,""empresa"":14004,""obra"":""E14A""}", {"Identificador_unid", "Num_CVen"}))
         Assert.Equal("CS-01 null", linhas("ConsultarUnidadesDoEmpreendimentoCliente", "{""cod_pessoa"":14004,""empresa"":14004,""obra"":""E14B""}", {"Identificador_unid", "Num_CVen"}))
-    End Sub
-
-    ''' <summary>A unit's owner is the owner of that company's unit: the client owning product 62100 number 1 of company 32759 is not shown the unit of the same product and number of company 32761.</summary>
-    <Fact>
-    Public Sub ProprietarioDaUnidadeDeOutraEmpresa()
-        api.Executar("INSERT INTO Pessoas (Cod_pes, Nome_pes) VALUES (62100, 'Dono 62100')")
-        api.Executar("INSERT INTO Empresas (Codigo_emp, Desc_emp) SELECT 32759, 'Empresa 32759' WHERE NOT EXISTS (SELECT 1 FROM Empresas WHERE Codigo_emp = 32759)")
-        api.Executar("INSERT INTO Empresas (Codigo_emp, Desc_emp) SELECT 32761, 'Empresa 32761' WHERE NOT EXISTS (SELECT 1 FROM Empresas WHERE Codigo_emp = 32761)")
-        api.Executar("INSERT INTO Obras (Empresa_obr, Cod_obr, Descr_obr) VALUES (32759, 'H62A', 'Obra H62A'), (32761, 'H62B', 'Obra H62B')")
-        api.Executar("INSERT INTO PrdSrv (NumProd_psc, Descricao_psc) VALUES (62100, 'Sala 62100')")
-        api.Executar("INSERT INTO UnidadePer (Empresa_unid, Prod_unid, NumPer_unid, Obra_unid, Vendido_unid, Identificador_unid) VALUES (32759, 62100, 1, 'H62A', 0, 'SL-A'), (32761, 62100, 1, 'H62B', 0, 'SL-B')")
-        api.Executar("INSERT INTO UnidadeProprietario (Empresa_unp, Prod_unp, NumPer_unp, CodPes_unp) VALUES (32759, 62100, 1, 62100)")
-
-        Try ' company 32759 goes at the end, as FiscalTests and PropostaTests use it too
-            Assert.Equal("32759|H62A", String.Join("|", JArray.Parse(api.Postar("Atendimento/ConsultarEmpreendimentosCliente", "{""cod_pessoa"":62100}"))(0)("MyTable").Skip(1).Select(Function(l) CStr(l("EmpObra")))))
-            Assert.Empty(JArray.Parse(api.Postar("Atendimento/ConsultarUnidadesDoEmpreendimentoCliente", "{""cod_pessoa"":62100,""empresa"":32761,""obra"":""H62B""}"))(0)("MyTable").Skip(1))
-        Finally
-            api.Executar("DELETE FROM Empresas WHERE Codigo_emp = 32759")
-        End Try
+        Assert.Equal("", linhas("ConsultarUnidadesDoEmpreendimentoCliente", "{""cod_pessoa"":14004,""empresa"":32761,""obra"":""H62B""}", {"Identificador_unid"}))
     End Sub
 
     ''' <summary>By category: ConsultarAtendimentoPorPessoaComentario lists the tickets of the categories given opened within the period (its last day whatever the hour), with the person's name; ConsultarCategoriaAtendimentoWeb lists the web's categories registered for a type of ticket; ConsultarCategDeComentAtivas lists the active categories.</summary>
