@@ -327,7 +327,7 @@ Public Class AtendimentoTests
         Assert.Equal("2 Aprovar null|1 Reprovar Retrabalho 14020", String.Join("|", JArray.Parse(texto)(0)("MyTable").Skip(1).Select(Function(l) $"{l("NumResp_pwpr")} {l("DescrResp_pwpr")} {l("Desc_cger")}")))
     End Sub
 
-    ''' <summary>An automatic ticket for a configured action (number 14000 here): GravarAtendimentoAutomatico opens it for the sale's client with the configuration's category, text and responsible, records the comment on its pendency and, as configured here, leaves it open; RetornaUsrResponsavelAtendAuto answers the action's responsible, and nothing for an action with no configuration.</summary>
+    ''' <summary>An automatic ticket for a configured action (number 14000 here): GravarAtendimentoAutomatico opens it for the sale's client with the configuration's category, text and responsible, records the comment on its pendency and, as configured here, leaves it open; RetornaUsrResponsavelAtendAuto answers the action's responsible, and nothing for an action with no configuration; an action sent by its name reads the configuration stored under its code: GeracaoCartaCobranca is action 13, as the component numbers it.</summary>
     <Fact>
     Public Sub AtendimentoAutomaticoDaVenda()
         api.Executar("INSERT INTO Pessoas (Cod_pes, Nome_pes) VALUES (14030, 'Comprador 14030')")
@@ -340,6 +340,7 @@ Public Class AtendimentoTests
             "VALUES (14030, 1, 1, 'auto14', 'Conferir', 0, 1, 'auto14', '2026-01-01', 0, 0, 0)")
         api.Executar("INSERT INTO PassoWorkFlowSeq (NumPasso_pwfs, NumWorkflow_pwfs, NumVcwf_pwfs, Num_pwfs, NumSeq_pwfs, Caminho_pwfs) VALUES (1, 1, 14030, 1, NULL, 0)")
         api.Executar("INSERT INTO ConfigAtendimentoAutomatico (NumAcao_caa, CodigoCger_caa, NumCcm_caa, GerarAtdEncerrado_caa, DescrAtd_caa, UsrResp_caa) VALUES (14000, 'AT14030', 14030, 0, 'Boleto enviado 14030', 'auto14')")
+        api.Executar("INSERT INTO ConfigAtendimentoAutomatico (NumAcao_caa, CodigoCger_caa, NumCcm_caa, GerarAtdEncerrado_caa, DescrAtd_caa, UsrResp_caa) VALUES (13, 'AT45000', 45000, 0, 'Carta 45000', 'car45')")
 
         api.Postar("Atendimento/GravarAtendimentoAutomatico", "{""empresa"":""14007"",""obra"":""AU14"",""numero_venda"":""14000"",""acao_atendimento"":14000,""comentario"":""Segunda via 14030""}")
         Dim num = api.Executar("SELECT Num_atd FROM Atendimento WHERE CodPes_atd = 14030 AND CodCateg_atd = 'AT14030' AND Descr_atd = 'Boleto enviado 14030' AND UsrRespon_atd = 'auto14' AND Empresa_atd = 14007 AND Obra_atd = 'AU14' AND Status_atd = 0")
@@ -349,13 +350,6 @@ Public Class AtendimentoTests
 
         Assert.Equal("""auto14""", api.Postar("Atendimento/RetornaUsrResponsavelAtendAuto", "{""acao"":14000}"))
         Assert.Equal("""""", api.Postar("Atendimento/RetornaUsrResponsavelAtendAuto", "{""acao"":14001}"))
-    End Sub
-
-    ''' <summary>An action sent by its name reads the configuration stored under its code: GeracaoCartaCobranca is action 13, as the component numbers it.</summary>
-    <Fact>
-    Public Sub AcaoPorNomeLeSeuCodigo()
-        api.Executar("INSERT INTO ConfigAtendimentoAutomatico (NumAcao_caa, CodigoCger_caa, NumCcm_caa, GerarAtdEncerrado_caa, DescrAtd_caa, UsrResp_caa) VALUES (13, 'AT45000', 45000, 0, 'Carta 45000', 'car45')")
-
         Assert.Equal("""car45""", api.Postar("Atendimento/RetornaUsrResponsavelAtendAuto", "{""acao"":""GeracaoCartaCobranca""}"))
     End Sub
 
