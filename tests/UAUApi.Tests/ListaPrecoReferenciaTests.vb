@@ -37,24 +37,17 @@ Public Class ListaPrecoReferenciaTests
         Assert.DoesNotContain("I25011", mensagem)
     End Sub
 
-    ''' <summary>A list asked for by its number alone comes back whatever its status (here approved), with its own columns beside the labels the grouped query computes.</summary>
+    ''' <summary>A list asked for by its number alone comes back whatever its status (here approved), with its own columns beside the labels the grouped query computes, and its payment-days rule (RegraDiasPgto) read from its rule column, not from its number of days.</summary>
     <Fact>
     Public Sub ListaConsultadaPeloNumeroVemComSuasColunas()
-        Dim lista = api.Executar("INSERT INTO ListaPrecoReferencia (Descricao_lpr, Status_lpr, Tipo_lpr, DataVal_lpr, DataAlt_lpr, UrsAlt_lpr) " &
-            "VALUES ('Consulta 8120', 2, 0, '2026-12-31', '2026-01-01', 'U8120'); SELECT NumLista_lpr FROM ListaPrecoReferencia WHERE Descricao_lpr = 'Consulta 8120'")
+        Dim lista = api.Executar("INSERT INTO ListaPrecoReferencia (Descricao_lpr, Status_lpr, Tipo_lpr, DataVal_lpr, DataAlt_lpr, UrsAlt_lpr, RegraDiasPgto_lpr, DiasPagamento_lpr) " &
+            "VALUES ('Consulta 8120', 2, 0, '2026-12-31', '2026-01-01', 'U8120', 1, 30); SELECT NumLista_lpr FROM ListaPrecoReferencia WHERE Descricao_lpr = 'Consulta 8120'")
 
         Dim listas = JArray.Parse(api.Postar("ListaPrecoReferencia/ConsultarListaPrecoReferencia", $"{{""NumeroLista"":{lista}}}"))
 
         Assert.Equal({"Consulta 8120"}, listas.Select(Function(l) CStr(l("Descricao"))))
         Assert.Equal("U8120", CStr(listas(0)("UsuarioAlteracao")))
-    End Sub
-
-    ''' <summary>A list's payment-days rule (RegraDiasPgto) comes from its rule column, not from its number of days.</summary>
-    <Fact>
-    Public Sub ListaConsultadaTrazSuaRegraDeDiasDePagamento()
-        Dim lista = api.Executar("INSERT INTO ListaPrecoReferencia (Descricao_lpr, Status_lpr, Tipo_lpr, DataVal_lpr, DataAlt_lpr, UrsAlt_lpr, RegraDiasPgto_lpr, DiasPagamento_lpr) " &
-            "VALUES ('Regra 60050', 0, 0, '2026-12-31', '2026-01-01', 'U60050', 1, 30); SELECT NumLista_lpr FROM ListaPrecoReferencia WHERE Descricao_lpr = 'Regra 60050'")
-        Assert.Equal("1", CStr(JArray.Parse(api.Postar("ListaPrecoReferencia/ConsultarListaPrecoReferencia", $"{{""NumeroLista"":{lista}}}"))(0)("RegraDiasPgto")))
+        Assert.Equal("1", CStr(listas(0)("RegraDiasPgto")))
     End Sub
 
     ''' <summary>Inserts list 'Lista tag' (open) with input Itag (unit M3) and supplier tag, who holds the item unless told not; the list's number.</summary>
