@@ -71,14 +71,15 @@ Public Class ManutencaoPatrimonioTests
     End Sub
 
     ''' <summary>
-    ''' Saving a maintenance's items inserts them; saving again updates the ones sent and deletes the ones left out.
+    ''' Saving a maintenance's items inserts them; saving again updates the ones sent, matched by their own insumo code
+    ''' though not yet quoted (no quoted insumo), and deletes the ones left out.
     ''' </summary>
     <Fact>
     Public Sub ItensDaManutencaoSaoGravadosEDepoisSubstituidos()
         api.Executar("INSERT INTO InsumosGeral (Cod_ins, Descr_ins) VALUES ('I11020', 'Pneu'), ('I11021', 'Oleo')")
         api.Executar("INSERT INTO UnidInsumoGeral (CodIns_UnIns, CodUn_UnIns, Padrao_UnIns) VALUES ('I11020', 'UN', 1), ('I11021', 'L', 1)")
         Dim item = Function(numero As Integer, insumo As String, quantidade As Integer) "{""num_itensmnt"":" & numero & ",""nummnt_itensmnt"":1,""numpat_itensmnt"":11020," &
-            """codins_itensmnt"":""" & insumo & """,""insumo_itensmnt"":""" & insumo & """,""qtde_itensmnt"":" & quantidade & ",""precounit_itensmnt"":100," &
+            """codins_itensmnt"":""" & insumo & """,""qtde_itensmnt"":" & quantidade & ",""precounit_itensmnt"":100," &
             """usralt_itensmnt"":""ANA"",""dataalt_itensmnt"":""2024-03-01"",""tipo_itensmnt"":0,""codun_itensmnt"":""UN""}"
         Dim gravar = Sub(itens As String) api.Postar("ManutencaoPatrimonio/GravarItensManutencao",
             "{""numero_manutencao"":1,""numero_patrimonio"":11020,""itens_manutencao"":[" & itens & "]}")
@@ -106,21 +107,6 @@ Public Class ManutencaoPatrimonioTests
 
         Assert.Equal(2, CInt(api.Executar("SELECT SUM(Num_Mnt) FROM Manutencao WHERE NumPat_Mnt = 11021")))
         Assert.Equal("6 1", CStr(api.Executar("SELECT CAST((SELECT Status_Pat FROM Patrimonio WHERE Num_Pat = 11021) AS VARCHAR) + ' ' + CAST((SELECT Status_Pat FROM Patrimonio WHERE Num_Pat = 10450) AS VARCHAR)")))
-    End Sub
-
-    ''' <summary>A stored item not yet quoted (no quoted insumo) is matched by its own insumo code and altered.</summary>
-    <Fact>
-    Public Sub ItemSemInsumoCotadoEAlterado()
-        api.Executar("INSERT INTO InsumosGeral (Cod_ins, Descr_ins) VALUES ('I11520', 'Filtro')")
-        api.Executar("INSERT INTO UnidInsumoGeral (CodIns_UnIns, CodUn_UnIns, Padrao_UnIns) VALUES ('I11520', 'UN', 1)")
-        Dim gravar = Sub(quantidade As Integer) api.Postar("ManutencaoPatrimonio/GravarItensManutencao",
-            "{""numero_manutencao"":1,""numero_patrimonio"":11520,""itens_manutencao"":[{""num_itensmnt"":1,""nummnt_itensmnt"":1,""numpat_itensmnt"":11520," &
-            """codins_itensmnt"":""I11520"",""qtde_itensmnt"":" & quantidade & ",""precounit_itensmnt"":100," &
-            """usralt_itensmnt"":""ANA"",""dataalt_itensmnt"":""2024-03-01"",""tipo_itensmnt"":0,""codun_itensmnt"":""UN""}]}")
-
-        gravar(4)
-        gravar(2)
-        Assert.Equal("1 2", CStr(api.Executar("SELECT CAST(COUNT(*) AS VARCHAR) + ' ' + CAST(CAST(SUM(Qtde_ItensMnt) AS INT) AS VARCHAR) FROM ItensManut WHERE NumPat_ItensMnt = 11520")))
     End Sub
 
     ''' <summary>
