@@ -129,7 +129,10 @@ Public Class InsumosGeralTests
         Assert.Equal(1, CInt(api.Executar("SELECT AtInat_UnIns FROM UnidInsumoGeral WHERE CodIns_UnIns = 'I51031'")))
     End Sub
 
-    ''' <summary>A supply with a default unit whose description alone is sent, with no units, gets the new description.</summary>
+    ''' <summary>
+    ''' Supplies whose description alone is sent, with no units, get the new description, also one with a default unit; one with
+    ''' quality (SGQ) data keeps it, and its quotation date, purchase frequency and way of paying: a field not sent is left as stored.
+    ''' </summary>
     <Fact>
     Public Sub InsumoComUnidadePadraoAtualizadoSemUnidades()
         api.Permitir("OBINSGER")
@@ -137,10 +140,15 @@ Public Class InsumosGeralTests
         api.Executar("INSERT INTO Unidade (Cod_Un, Descricao_Un, AtInat_Un) VALUES ('W5141', 'Metro 51041', 0)")
         api.Executar("INSERT INTO InsumosGeral (Cod_ins, Descr_ins, AtInat_ins) VALUES ('I51041', 'Tubo 51041', 0)")
         api.Executar("INSERT INTO UnidInsumoGeral (CodIns_UnIns, CodUn_UnIns, Padrao_UnIns, AtInat_UnIns, UsrCad_UnIns, DataCad_UnIns) VALUES ('I51041', 'W5141', 1, 0, 'ANA', '2024-01-01')")
+        api.Executar("INSERT INTO InsumosGeral (Cod_ins, Descr_ins, AtInat_ins, Dtcot_ins, Tcompra_ins, Tvenc_ins) VALUES ('I13560', 'Manta 13560', 0, '2024-03-01', 'M', 'AV')")
+        api.Executar("INSERT INTO insumossgq (CodInsumo_ins, Especi_ins, Crite_ins, Verifi_ins, Controlar_ins) VALUES ('I13560', 'Norma 13560', 'Criterio 13560', 1, 1)")
 
-        api.Postar("InsumosGeral/AtualizarInsumosGeral", "{""listaInsumosAtualizar"":[{""codigo"":""I51041"",""descricao"":""Tubo PVC 51041""}]}")
+        api.Postar("InsumosGeral/AtualizarInsumosGeral", "{""listaInsumosAtualizar"":[{""codigo"":""I51041"",""descricao"":""Tubo PVC 51041""},{""codigo"":""I13560"",""descricao"":""Manta asfaltica 13560""}]}")
 
         Assert.Equal("Tubo PVC 51041", api.Executar("SELECT Descr_ins FROM InsumosGeral WHERE Cod_ins = 'I51041'"))
+        Assert.Equal("Manta asfaltica 13560", api.Executar("SELECT Descr_ins FROM InsumosGeral WHERE Cod_ins = 'I13560'"))
+        Assert.Equal("Norma 13560 Criterio 13560 1", api.Executar("SELECT ISNULL(Especi_ins, '') + ' ' + ISNULL(Crite_ins, '') + ' ' + CAST(Verifi_ins AS VARCHAR) FROM insumossgq WHERE CodInsumo_ins = 'I13560'"))
+        Assert.Equal("2024-03-01 M AV", api.Executar("SELECT ISNULL(CONVERT(VARCHAR(10), Dtcot_ins, 120), '') + ' ' + ISNULL(Tcompra_ins, '') + ' ' + ISNULL(Tvenc_ins, '') FROM InsumosGeral WHERE Cod_ins = 'I13560'"))
     End Sub
 
     ''' <summary>
@@ -236,24 +244,6 @@ Public Class InsumosGeralTests
         Finally
             api.Executar("UPDATE UsrProg SET Atrib_up = 126 WHERE User_up = '' AND Prog_up = 'OBCOMGER'")
         End Try
-    End Sub
-
-    ''' <summary>
-    ''' A supply with quality (SGQ) data sent with its description alone keeps its quality data, and its quotation date, purchase
-    ''' frequency and way of paying: a field not sent is left as stored.
-    ''' </summary>
-    <Fact>
-    Public Sub DadosSGQMantidosAoAlterarSoADescricao()
-        api.Permitir("OBINSGER")
-        api.Executar("INSERT INTO ConfigGerais (Item_cfg, Configuracao_cfg, Valor_cfg) SELECT 'ConfGeral', 'WPreUnitCasasDec', '4' WHERE NOT EXISTS (SELECT 1 FROM ConfigGerais WHERE Item_cfg = 'ConfGeral' AND Configuracao_cfg = 'WPreUnitCasasDec')")
-        api.Executar("INSERT INTO InsumosGeral (Cod_ins, Descr_ins, AtInat_ins, Dtcot_ins, Tcompra_ins, Tvenc_ins) VALUES ('I13560', 'Manta 13560', 0, '2024-03-01', 'M', 'AV')")
-        api.Executar("INSERT INTO insumossgq (CodInsumo_ins, Especi_ins, Crite_ins, Verifi_ins, Controlar_ins) VALUES ('I13560', 'Norma 13560', 'Criterio 13560', 1, 1)")
-
-        api.Postar("InsumosGeral/AtualizarInsumosGeral", "{""listaInsumosAtualizar"":[{""codigo"":""I13560"",""descricao"":""Manta asfaltica 13560""}]}")
-
-        Assert.Equal("Manta asfaltica 13560", api.Executar("SELECT Descr_ins FROM InsumosGeral WHERE Cod_ins = 'I13560'"))
-        Assert.Equal("Norma 13560 Criterio 13560 1", api.Executar("SELECT ISNULL(Especi_ins, '') + ' ' + ISNULL(Crite_ins, '') + ' ' + CAST(Verifi_ins AS VARCHAR) FROM insumossgq WHERE CodInsumo_ins = 'I13560'"))
-        Assert.Equal("2024-03-01 M AV", api.Executar("SELECT ISNULL(CONVERT(VARCHAR(10), Dtcot_ins, 120), '') + ' ' + ISNULL(Tcompra_ins, '') + ' ' + ISNULL(Tvenc_ins, '') FROM InsumosGeral WHERE Cod_ins = 'I13560'"))
     End Sub
 
     ''' <summary>
