@@ -70,18 +70,20 @@ Public Class ComposicoesTests
     End Sub
 
     ''' <summary>
-    ''' Compositions updated in a batch get the description and the cost type sent (upper-cased); a code sent twice, also in
-    ''' other letters, is refused and neither copy is written.
+    ''' Compositions updated in a batch get the description and the cost type sent (upper-cased), also one sent with its code in
+    ''' other letters than stored (c23910 for C23910), as the code is looked up; a code sent twice, also in other letters, is
+    ''' refused and neither copy is written.
     ''' </summary>
     <Fact>
     Public Sub ComposicoesAtualizadasEmLoteMenosAsRepetidas()
         api.Permitir("OBCOMGER")
-        api.Executar("INSERT INTO Composicoes (Cod_comp, Descr_comp, Unid_comp, Custo_comp, Status_comp) VALUES ('C16001', 'Pintura 16001', 'M2', 'D', 0), ('C16002', 'Forro 16002', 'M2', 'D', 0)")
+        api.Executar("INSERT INTO Composicoes (Cod_comp, Descr_comp, Unid_comp, Custo_comp, Status_comp) VALUES ('C16001', 'Pintura 16001', 'M2', 'D', 0), ('C16002', 'Forro 16002', 'M2', 'D', 0), ('C23910', 'Chapisco 23910', 'M2', 'D', 0)")
         Dim atualizar = Function(composicoes As String) api.Cliente.PostAsync("api/v1/Composicoes/AtualizarComposicoes", New StringContent(
             "{""listaComposicoesAtualizar"":[" & composicoes & "]}", Text.Encoding.UTF8, "application/json")).Result.StatusCode
 
-        Assert.Equal(HttpStatusCode.OK, atualizar("{""codigo"":""C16001"",""descricao"":""Pintura acrilica 16001"",""tipoCusto"":""i""}"))
+        Assert.Equal(HttpStatusCode.OK, atualizar("{""codigo"":""C16001"",""descricao"":""Pintura acrilica 16001"",""tipoCusto"":""i""},{""codigo"":""c23910"",""descricao"":""Chapisco rolado 23910""}"))
         Assert.Equal("Pintura acrilica 16001 I", api.Executar("SELECT Descr_comp + ' ' + Custo_comp FROM Composicoes WHERE Cod_comp = 'C16001'"))
+        Assert.Equal("Chapisco rolado 23910", api.Executar("SELECT Descr_comp FROM Composicoes WHERE Cod_comp = 'C23910'"))
 
         Assert.Equal(HttpStatusCode.BadRequest, atualizar("{""codigo"":""C16002"",""descricao"":""Forro A""},{""codigo"":""C16002"",""descricao"":""Forro B""}"))
         Assert.Equal("Forro 16002", api.Executar("SELECT Descr_comp FROM Composicoes WHERE Cod_comp = 'C16002'"))
@@ -188,18 +190,5 @@ Public Class ComposicoesTests
         Assert.StartsWith("Composições|Alteração|", evento)
         Assert.Contains($"Campo alterado: Descrição{vbLf}Valor anterior: Reboco 31090{vbLf}Valor atual: Reboco novo 31090", evento.Replace(vbCr, ""))
         Assert.DoesNotContain("C31091", evento)
-    End Sub
-
-    ''' <summary>
-    ''' A batch update finds the stored composition whatever the letter case of the code sent, as the code is looked up: the
-    ''' composition stored as C23910, sent as c23910, gets the description sent.
-    ''' </summary>
-    <Fact>
-    Public Sub ComposicaoAtualizadaEmLotePeloCodigoEmMinusculas()
-        api.Permitir("OBCOMGER")
-        api.Executar("INSERT INTO Composicoes (Cod_comp, Descr_comp, Unid_comp, Custo_comp, Status_comp) VALUES ('C23910', 'Chapisco 23910', 'M2', 'D', 0)")
-
-        api.Postar("Composicoes/AtualizarComposicoes", "{""listaComposicoesAtualizar"":[{""codigo"":""c23910"",""descricao"":""Chapisco rolado 23910""}]}")
-        Assert.Equal("Chapisco rolado 23910", api.Executar("SELECT Descr_comp FROM Composicoes WHERE Cod_comp = 'C23910'"))
     End Sub
 End Class
