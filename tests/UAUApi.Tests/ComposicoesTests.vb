@@ -126,25 +126,19 @@ Public Class ComposicoesTests
         Assert.Equal({"C23012 Laje 23012"}, composicoes.Select(Function(c) $"{c("Cod_comp")} {c("Descr_comp")}"))
     End Sub
 
-    ''' <summary>The compositions whose description holds the word sent, also at its start.</summary>
-    <Fact>
-    Public Sub ComposicoesPorPalavraDaDescricao()
-        InserirComposicoes("'C23021', 'Muro de arrimo 23021'", "'C23022', 'Muro de divisa 23022'", "'C23023', 'Arrimo 23023'")
-
-        Dim composicoes = Newtonsoft.Json.Linq.JArray.Parse(api.Postar("Composicoes/ConsultarComposicoesPorDescricao", "{""descricao"":""arrimo""}")).Skip(1)
-        Assert.Equal({"C23021", "C23023"}, composicoes.Select(Function(c) CStr(c("Cod_comp"))).OrderBy(Function(c) c))
-    End Sub
-
     ''' <summary>
-    ''' A description of several words is searched word by word, in order, anything between them ('viga 6701' finds
-    ''' 'Viga de concreto 6701'), as the route's remarks give it; a description holding only one of the words is left out.
+    ''' The compositions whose description holds the word sent, also at its start; a description of several words is searched
+    ''' word by word, in order, anything between them ('viga 6701' finds 'Viga de concreto 6701'), as the route's remarks give
+    ''' it, and a description holding only one of the words is left out.
     ''' </summary>
     <Fact>
-    Public Sub ComposicoesPorVariasPalavrasDaDescricao()
-        InserirComposicoes("'C6701', 'Viga de concreto 6701'", "'C6702', 'Viga 6702 de concreto'")
+    Public Sub ComposicoesPorPalavraDaDescricao()
+        InserirComposicoes("'C23021', 'Muro de arrimo 23021'", "'C23022', 'Muro de divisa 23022'", "'C23023', 'Arrimo 23023'", "'C6701', 'Viga de concreto 6701'", "'C6702', 'Viga 6702 de concreto'")
+        Dim codigos = Function(descricao As String) Newtonsoft.Json.Linq.JArray.Parse(api.Postar("Composicoes/ConsultarComposicoesPorDescricao", "{""descricao"":""" & descricao & """}")).Skip(1).
+            Select(Function(c) CStr(c("Cod_comp"))).OrderBy(Function(c) c)
 
-        Dim composicoes = Newtonsoft.Json.Linq.JArray.Parse(api.Postar("Composicoes/ConsultarComposicoesPorDescricao", "{""descricao"":""viga 6701""}")).Skip(1)
-        Assert.Equal({"C6701"}, composicoes.Select(Function(c) CStr(c("Cod_comp"))))
+        Assert.Equal({"C23021", "C23023"}, codigos("arrimo"))
+        Assert.Equal({"C6701"}, codigos("viga 6701"))
     End Sub
 
     ''' <summary>Every composition stored comes back.</summary>
