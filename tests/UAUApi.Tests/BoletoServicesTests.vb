@@ -47,7 +47,8 @@ Public Class BoletoServicesTests
 
     ''' <summary>
     ''' The early-payment lines of a slip's message take the sale's last readjusted installment (ContasReceberCalc)
-    ''' when none of the slip's installments comes after it.
+    ''' when none of the slip's installments comes after it, its discount printed whole in its 15 places (as its value
+    ''' beside it), not cut at 10.
     ''' </summary>
     <Fact>
     Public Sub MensagemDoBoletoDaAUltimaParcelaReajustada()
@@ -59,30 +60,10 @@ Public Class BoletoServicesTests
         api.Executar("INSERT INTO Boleto (SeuNum_Bol, Banco_Bol, ClienteVen_Bol, Empresa_bol) VALUES (45400, 32751, 45400, 32751)")
         api.Executar("INSERT INTO RecebAuto (SeuNum_Rea, Banco_Rea, NumParcPrc_Rea, TipoPrc_Rea, NumParcGerPrc_Rea, Empresa_rea, ObraPrc_Rea, NumVendPrc_Rea, ValorPar_Rea) VALUES (45400, 32751, 3, 'Q45', 1, 32751, 'M4540', 45400, 100)")
         api.Executar("INSERT INTO ContasReceber (NumParc_Prc, Tipo_Prc, NumParcGer_Prc, Empresa_prc, Obra_Prc, NumVend_prc, Data_Prc, TotParcGrupo_prc) VALUES (3, 'Q45', 1, 32751, 'M4540', 45400, '2024-02-10', 12)")
-        api.Executar("INSERT INTO ContasReceberCalc (Empresa_crc, Obra_crc, NumVend_crc, NumParc_crc, Tipo_crc, NumParcGer_crc, DataCalc_crc, ValParcela_crc, ValParcelaAntec_crc) VALUES (32751, 'M4540', 45400, 3, 'Q45', 1, '2024-02-01', 500, 450)")
+        api.Executar("INSERT INTO ContasReceberCalc (Empresa_crc, Obra_crc, NumVend_crc, NumParc_crc, Tipo_crc, NumParcGer_crc, DataCalc_crc, ValParcela_crc, ValParcelaAntec_crc) VALUES (32751, 'M4540', 45400, 3, 'Q45', 1, '2024-02-01', 10000500.25, 500)")
 
-        Assert.Equal("""ULTIMA 500,00""", api.Postar("BoletoServices/ObterMensagemDoBoleto",
-            "{""seu_numero"":45400,""cod_banco"":32751,""cod_empresa"":32751,""carteira"":""17"",""instrucao"":""[Início Mensagem de Antecipação]Ultima [Valor da última parcela da venda][Fim Mensagem de Antecipação]""}"))
-    End Sub
-
-    ''' <summary>
-    ''' The early-payment discount of the sale's last installment is printed whole in its 15 places (as the value and
-    ''' the advanced value of that installment beside it), not cut at 10.
-    ''' </summary>
-    <Fact>
-    Public Sub MensagemDoBoletoDaODescontoDaUltimaParcelaInteiro()
-        api.Executar("INSERT INTO Empresas (Codigo_emp, Desc_emp) VALUES (32763, 'Emp 32763')")
-        api.Executar("INSERT INTO Obras (Empresa_obr, Cod_obr, Descr_obr) VALUES (32763, 'H6503', 'Obra H6503')")
-        api.Executar("INSERT INTO Pessoas (Cod_pes, Nome_pes) VALUES (65030, 'Rui')")
-        api.Executar("INSERT INTO Bancos (Numero_banco, Nome_banco) VALUES (32763, 'Banco 32763')")
-        api.Executar("INSERT INTO Parcelas (Tipo_par, Descricao_par) VALUES ('H63', 'Parcela')")
-        api.Executar("INSERT INTO Boleto (SeuNum_Bol, Banco_Bol, ClienteVen_Bol, Empresa_bol) VALUES (65030, 32763, 65030, 32763)")
-        api.Executar("INSERT INTO RecebAuto (SeuNum_Rea, Banco_Rea, NumParcPrc_Rea, TipoPrc_Rea, NumParcGerPrc_Rea, Empresa_rea, ObraPrc_Rea, NumVendPrc_Rea, ValorPar_Rea) VALUES (65030, 32763, 3, 'H63', 1, 32763, 'H6503', 65030, 100)")
-        api.Executar("INSERT INTO ContasReceber (NumParc_Prc, Tipo_Prc, NumParcGer_Prc, Empresa_prc, Obra_Prc, NumVend_prc, Data_Prc, TotParcGrupo_prc) VALUES (3, 'H63', 1, 32763, 'H6503', 65030, '2024-02-10', 12)")
-        api.Executar("INSERT INTO ContasReceberCalc (Empresa_crc, Obra_crc, NumVend_crc, NumParc_crc, Tipo_crc, NumParcGer_crc, DataCalc_crc, ValParcela_crc, ValParcelaAntec_crc) VALUES (32763, 'H6503', 65030, 3, 'H63', 1, '2024-02-01', 10000500.25, 500)")
-
-        Assert.Equal("""DESCONTO 10.000.000,25""", api.Postar("BoletoServices/ObterMensagemDoBoleto",
-            "{""seu_numero"":65030,""cod_banco"":32763,""cod_empresa"":32763,""carteira"":""17"",""instrucao"":""[Início Mensagem de Antecipação]Desconto [Valor de desconto da última parcela da venda][Fim Mensagem de Antecipação]""}"))
+        Assert.Equal("""ULTIMA 10.000.500,25 DESCONTO 10.000.000,25""", api.Postar("BoletoServices/ObterMensagemDoBoleto",
+            "{""seu_numero"":45400,""cod_banco"":32751,""cod_empresa"":32751,""carteira"":""17"",""instrucao"":""[Início Mensagem de Antecipação]Ultima [Valor da última parcela da venda] Desconto [Valor de desconto da última parcela da venda][Fim Mensagem de Antecipação]""}"))
     End Sub
 
     ''' <summary>
