@@ -10,7 +10,8 @@ Public Class OrcamentoTests
 
     ''' <summary>
     ''' A level and two items put in a budget service's structure: the level sums its items' quantity and value, and
-    ''' the budget is marked to be calculated again.
+    ''' the budget is marked to be calculated again; altering an item sums the level again, and deleting an item takes
+    ''' it out of the level's sum.
     ''' </summary>
     <Fact>
     Public Sub EstruturaIncluidaSomaOsItensNoNivelEPedeORecalculo()
@@ -24,9 +25,17 @@ Public Class OrcamentoTests
         api.Postar("Orcamento/InserirEstruturaServicoDeOrcamento",
                    $"{{""EstruturasDeServicoDeOrcamento"":[{estrutura("1", 0, 0, 0)},{estrutura("1.1", 1, 3, 10)},{estrutura("1.2", 1, 2, 5)}]}}")
 
-        Assert.Equal(5, CInt(api.Executar("SELECT Qtde_eo FROM EstruturaOrca WHERE Obra_eo = 'OR1' AND Sequencia_eo = '1'")))
-        Assert.Equal(15, CInt(api.Executar("SELECT Valor_eo FROM EstruturaOrca WHERE Obra_eo = 'OR1' AND Sequencia_eo = '1'")))
+        Dim nivel = Function() api.Executar("SELECT CAST(CAST(Qtde_eo AS INT) AS VARCHAR) + ' ' + CAST(CAST(Valor_eo AS INT) AS VARCHAR) FROM EstruturaOrca WHERE Obra_eo = 'OR1' AND Sequencia_eo = '1'")
+        Assert.Equal("5 15", CStr(nivel()))
         Assert.Equal(0, CInt(api.Executar("SELECT Calculado_orc FROM Orcamento WHERE Obra_orc = 'OR1'")))
+
+        api.Postar("Orcamento/AtualizarEstruturaServicoDeOrcamento", $"{{""EstruturasDeServicoDeOrcamento"":[{estrutura("1.1", 1, 4, 12)}]}}")
+        Assert.Equal("6 17", CStr(nivel()))
+
+        api.Postar("Orcamento/ExcluirEstruturaServicoDeOrcamento", "{""EstruturasDeServicoDeOrcamento"":[{""empresa"":6000,""obra"":""OR1"",""numOrcamento"":1," &
+            """item"":""01"",""servico"":""SV1"",""sequencia"":""1.2""}]}")
+        Assert.Equal(0, CInt(api.Executar("SELECT COUNT(*) FROM EstruturaOrca WHERE Obra_eo = 'OR1' AND Sequencia_eo = '1.2'")))
+        Assert.Equal("4 12", CStr(nivel()))
     End Sub
 
     ''' <summary>
@@ -77,30 +86,6 @@ Public Class OrcamentoTests
         Assert.Equal(60, CInt(gravada()))
         api.Postar("Orcamento/ExcluirPlanilhaCronograma", cronograma(60))
         Assert.Equal(0, CInt(api.Executar("SELECT COUNT(*) FROM PlanilhaCronograma WHERE Empresa_plm = 11060")))
-    End Sub
-
-    ''' <summary>
-    ''' Altering an item of a budget service's structure sums the level again; deleting an item takes it out of the level's sum.
-    ''' </summary>
-    <Fact>
-    Public Sub EstruturaAlteradaEExcluidaRefazOsNiveis()
-        api.Executar("INSERT INTO Planilha (Empresa_pla, Obra_pla, NumOrca_pla, Serv_pla, Item_pla, Qdade_pla) VALUES (11061, 'O1107', 1, 'S1107', '01', 10)")
-        api.Executar("INSERT INTO ItensDeEstrutura (Codigo_cger, Desc_cger, AtInat_cger) VALUES ('E11061', 'Bloco', 0)")
-        api.Executar("INSERT INTO Orcamento (Empresa_orc, Obra_orc, Cod_orc, Desc_orc, Calculado_orc) VALUES (11061, 'O1107', 1, 'Torre', 1)")
-        Dim estrutura = Function(sequencia As String, tipo As Integer, qtde As Double, valor As Double) _
-            $"{{""empresa"":11061,""obra"":""O1107"",""numOrcamento"":1,""item"":""01"",""servico"":""S1107"",""sequencia"":""{sequencia}""," &
-            $"""tipoEstrutura"":{tipo},""codigo"":""E11061"",""qtde"":{qtde},""valor"":{valor}}}"
-        Dim nivel = Function() api.Executar("SELECT CAST(CAST(Qtde_eo AS INT) AS VARCHAR) + ' ' + CAST(CAST(Valor_eo AS INT) AS VARCHAR) FROM EstruturaOrca WHERE Obra_eo = 'O1107' AND Sequencia_eo = '1'")
-        api.Postar("Orcamento/InserirEstruturaServicoDeOrcamento",
-                   $"{{""EstruturasDeServicoDeOrcamento"":[{estrutura("1", 0, 0, 0)},{estrutura("1.1", 1, 3, 10)},{estrutura("1.2", 1, 2, 5)}]}}")
-
-        api.Postar("Orcamento/AtualizarEstruturaServicoDeOrcamento", $"{{""EstruturasDeServicoDeOrcamento"":[{estrutura("1.1", 1, 4, 12)}]}}")
-        Assert.Equal("6 17", CStr(nivel()))
-
-        api.Postar("Orcamento/ExcluirEstruturaServicoDeOrcamento", "{""EstruturasDeServicoDeOrcamento"":[{""empresa"":11061,""obra"":""O1107"",""numOrcamento"":1," &
-            """item"":""01"",""servico"":""S1107"",""sequencia"":""1.2""}]}")
-        Assert.Equal(0, CInt(api.Executar("SELECT COUNT(*) FROM EstruturaOrca WHERE Obra_eo = 'O1107' AND Sequencia_eo = '1.2'")))
-        Assert.Equal("4 12", CStr(nivel()))
     End Sub
 
     ''' <summary>
