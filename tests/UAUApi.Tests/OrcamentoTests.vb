@@ -40,7 +40,9 @@ Public Class OrcamentoTests
 
     ''' <summary>
     ''' A service put in a budget: its sheet line takes the composition's description and unit with the quantity
-    ''' given, and the composition's input goes into the budget with its coefficient, price and unit.
+    ''' given, and the composition's input goes into the budget with its coefficient, price and unit. Then another input
+    ''' put into the budget's composition is added to it; the first gets the price it is altered to, and deleting that one
+    ''' takes it out of the budget's composition.
     ''' </summary>
     <Fact>
     Public Sub ServicoInseridoNoOrcamentoLevaAComposicaoEOsInsumos()
@@ -51,7 +53,8 @@ Public Class OrcamentoTests
             "INSERT INTO Orcamento (Empresa_orc, Obra_orc, Cod_orc, Desc_orc) VALUES (6000, 'O6000', 6000, 'Torre')",
             "INSERT INTO Composicoes (Cod_comp, Descr_comp, Unid_comp, Prod_comp, Custo_comp, CivilPes_comp, AtInat_comp) VALUES ('C6000', 'Alvenaria', 'm2', 1, 'D', 0, 0)",
             "INSERT INTO InsumosGeral (Cod_ins, Descr_ins, Unid_ins, Preco_ins, Tipo_ins, Encargo_ins, AtInat_ins) VALUES ('I6000', 'Tijolo', 'un', 0.5, 3, 0, 0)",
-            "INSERT INTO UnidInsumoGeral (CodIns_UnIns, CodUn_UnIns, Padrao_UnIns) VALUES ('I6000', 'un', 1)",
+            "INSERT INTO InsumosGeral (Cod_ins, Descr_ins, Unid_ins, Preco_ins, Tipo_ins, Encargo_ins, AtInat_ins) VALUES ('I11063', 'Argamassa', 'kg', 0.3, 3, 0, 0)",
+            "INSERT INTO UnidInsumoGeral (CodIns_UnIns, CodUn_UnIns, Padrao_UnIns) VALUES ('I6000', 'un', 1), ('I11063', 'kg', 1)",
             "INSERT INTO CompInsGeral (Comp_cins, Ins_cins, Coef_cins, Tins_cins) VALUES ('C6000', 'I6000', 25, 0)"}
             api.Executar(comando)
         Next
@@ -61,6 +64,18 @@ Public Class OrcamentoTests
         Assert.Equal("Alvenaria m2 10", api.Executar("SELECT Descr_pla + ' ' + Unid_pla + ' ' + CAST(CAST(Qdade_pla AS INT) AS VARCHAR) FROM Planilha WHERE Empresa_pla = 6000 AND Item_pla = '01' AND Serv_pla = 'C6000'"))
         Assert.Equal("I6000 un", api.Executar("SELECT Ins_cio + ' ' + CodUn_InsO FROM CInsOrca INNER JOIN InsumoOrca ON Empresa_InsO = Empresa_cio AND Obra_InsO = Obra_cio AND CodOrc_InsO = NumOrca_cio AND CodIns_InsO = Ins_cio WHERE Empresa_cio = 6000 AND Comp_cio = 'C6000'"))
         Assert.Equal(12.5D, CDec(api.Executar("SELECT Coef_cio * Preco_cio FROM CInsOrca WHERE Empresa_cio = 6000 AND Comp_cio = 'C6000'")))
+        Dim insumo = Function(codigo As String, preco As Double) New With {.empresa = 6000, .obra = "O6000", .orcamento = 6000, .composicao = "C6000",
+            .insumo = codigo, .usuario = "API", .quantidade = 25, .preco = preco, .tipoInsumo = 0, .encargo = 0}
+
+        api.Postar("Orcamento/InserirInsumoOrcamento", JsonConvert.SerializeObject(New With {.InsumosOrcamento = {insumo("I11063", 0.3)}}))
+        Assert.Equal(1, CInt(api.Executar("SELECT COUNT(*) FROM CInsOrca WHERE Empresa_cio = 6000 AND Comp_cio = 'C6000' AND Ins_cio = 'I11063'")))
+
+        api.Postar("Orcamento/AlterarInsumoOrcamento", JsonConvert.SerializeObject(insumo("I6000", 0.8)))
+        Assert.Equal(0.8D, CDec(api.Executar("SELECT Preco_cio FROM CInsOrca WHERE Empresa_cio = 6000 AND Comp_cio = 'C6000' AND Ins_cio = 'I6000'")))
+
+        api.Postar("Orcamento/ExcluirInsumoOrcamento", JsonConvert.SerializeObject(insumo("I6000", 0.8)))
+        Assert.Equal("I11063", api.Executar("SELECT MAX(Ins_cio) FROM CInsOrca WHERE Empresa_cio = 6000 AND Comp_cio = 'C6000'"))
+        Assert.Equal(1, CInt(api.Executar("SELECT COUNT(*) FROM CInsOrca WHERE Empresa_cio = 6000 AND Comp_cio = 'C6000'")))
     End Sub
 
     ''' <summary>
@@ -86,40 +101,6 @@ Public Class OrcamentoTests
         Assert.Equal(60, CInt(gravada()))
         api.Postar("Orcamento/ExcluirPlanilhaCronograma", cronograma(60))
         Assert.Equal(0, CInt(api.Executar("SELECT COUNT(*) FROM PlanilhaCronograma WHERE Empresa_plm = 11060")))
-    End Sub
-
-    ''' <summary>
-    ''' An input put into a budget's composition is added to it; another gets the price it is altered to, and deleting that one
-    ''' takes it out of the budget's composition.
-    ''' </summary>
-    <Fact>
-    Public Sub InsumosDaComposicaoDoOrcamentoIncluidoAlteradoEExcluido()
-        api.Permitir("OBORCOBR")
-        For Each comando In {
-            "INSERT INTO Empresas (Codigo_emp, Desc_emp) VALUES (11062, 'Onze mil')",
-            "INSERT INTO Obras (Empresa_obr, Cod_obr, Descr_obr, Status_obr) VALUES (11062, 'O1108', 'Torre', 0)",
-            "INSERT INTO Orcamento (Empresa_orc, Obra_orc, Cod_orc, Desc_orc) VALUES (11062, 'O1108', 1, 'Torre')",
-            "INSERT INTO Composicoes (Cod_comp, Descr_comp, Unid_comp, Prod_comp, Custo_comp, CivilPes_comp, AtInat_comp) VALUES ('C11062', 'Alvenaria', 'm2', 1, 'D', 0, 0)",
-            "INSERT INTO InsumosGeral (Cod_ins, Descr_ins, Unid_ins, Preco_ins, Tipo_ins, Encargo_ins, AtInat_ins) VALUES ('I11062', 'Tijolo', 'un', 0.5, 3, 0, 0)",
-            "INSERT INTO InsumosGeral (Cod_ins, Descr_ins, Unid_ins, Preco_ins, Tipo_ins, Encargo_ins, AtInat_ins) VALUES ('I11063', 'Argamassa', 'kg', 0.3, 3, 0, 0)",
-            "INSERT INTO UnidInsumoGeral (CodIns_UnIns, CodUn_UnIns, Padrao_UnIns) VALUES ('I11062', 'un', 1), ('I11063', 'kg', 1)",
-            "INSERT INTO CompInsGeral (Comp_cins, Ins_cins, Coef_cins, Tins_cins) VALUES ('C11062', 'I11062', 25, 0)"}
-            api.Executar(comando)
-        Next
-        api.Postar("Orcamento/InserirServicoOrcamento", JsonConvert.SerializeObject(New With {.ServicosOrcamento = {New With {
-            .empresa = 11062, .obra = "O1108", .numOrcamento = 1, .item = "01", .servico = "C11062", .quantidade = 10, .usuario = "API"}}}))
-        Dim insumo = Function(codigo As String, preco As Double) New With {.empresa = 11062, .obra = "O1108", .orcamento = 1, .composicao = "C11062",
-            .insumo = codigo, .usuario = "API", .quantidade = 25, .preco = preco, .tipoInsumo = 0, .encargo = 0}
-
-        api.Postar("Orcamento/InserirInsumoOrcamento", JsonConvert.SerializeObject(New With {.InsumosOrcamento = {insumo("I11063", 0.3)}}))
-        Assert.Equal(1, CInt(api.Executar("SELECT COUNT(*) FROM CInsOrca WHERE Empresa_cio = 11062 AND Comp_cio = 'C11062' AND Ins_cio = 'I11063'")))
-
-        api.Postar("Orcamento/AlterarInsumoOrcamento", JsonConvert.SerializeObject(insumo("I11062", 0.8)))
-        Assert.Equal(0.8D, CDec(api.Executar("SELECT Preco_cio FROM CInsOrca WHERE Empresa_cio = 11062 AND Comp_cio = 'C11062' AND Ins_cio = 'I11062'")))
-
-        api.Postar("Orcamento/ExcluirInsumoOrcamento", JsonConvert.SerializeObject(insumo("I11062", 0.8)))
-        Assert.Equal("I11063", api.Executar("SELECT MAX(Ins_cio) FROM CInsOrca WHERE Empresa_cio = 11062 AND Comp_cio = 'C11062'"))
-        Assert.Equal(1, CInt(api.Executar("SELECT COUNT(*) FROM CInsOrca WHERE Empresa_cio = 11062 AND Comp_cio = 'C11062'")))
     End Sub
 
     ''' <summary>Altering a service's schedule for a period takes out the structures' schedule of that period.</summary>
