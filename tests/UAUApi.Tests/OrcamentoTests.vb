@@ -385,22 +385,25 @@ Public Class OrcamentoTests
 
     ''' <summary>
     ''' Deleting a sequence of a budget service's structure deletes it with the levels under it, not a sibling whose number begins
-    ''' with the same digits (10 beside 1); a sequence the service's follow-up counts on is not deleted, nor the level above it that
-    ''' would take it along, and the answer says why.
+    ''' with the same digits (10 beside 1), and takes that service's structure schedule with it while another service of the same
+    ''' item keeps its own; a sequence the service's follow-up counts on is not deleted, nor the level above it that would take it
+    ''' along, and the answer says why.
     ''' </summary>
     <Fact>
     Public Sub EstruturaExcluidaSemAIrmaDeMesmoInicioEComAcompanhamentoRecusada()
-        api.Executar("INSERT INTO Planilha (Empresa_pla, Obra_pla, NumOrca_pla, Serv_pla, Item_pla, Qdade_pla) VALUES (31050, 'O3105', 1, 'S3105', '01', 10)")
+        api.Executar("INSERT INTO Planilha (Empresa_pla, Obra_pla, NumOrca_pla, Serv_pla, Item_pla, Qdade_pla) VALUES (31050, 'O3105', 1, 'S3105', '01', 10), (31050, 'O3105', 1, 'S21261', '01', 10)")
         api.Executar("INSERT INTO ItensDeEstrutura (Codigo_cger, Desc_cger, AtInat_cger) VALUES ('E31050', 'Bloco', 0)")
         api.Executar("INSERT INTO Orcamento (Empresa_orc, Obra_orc, Cod_orc, Desc_orc, Calculado_orc) VALUES (31050, 'O3105', 1, 'Torre', 1)")
         api.Executar("INSERT INTO PlanilhaAcServico (Empresa_pas, Obra_pas, NumOrca_pas, Serv_pas, Item_pas, Sequencia_pas, Periodo_pas, Num_pas, Qtde_pas) VALUES (31050, 'O3105', 1, 'S3105', '01', '2.1', '2024-03-01', 1, 1)")
         Dim chave = """empresa"":31050,""obra"":""O3105"",""numOrcamento"":1,""item"":""01"",""servico"":""S3105"""
         Dim estruturas = String.Join(",", {("1", 0), ("1.1", 1), ("10", 0), ("2", 0), ("2.1", 1)}.Select(Function(e) $"{{{chave},""sequencia"":""{e.Item1}"",""tipoEstrutura"":{e.Item2},""codigo"":""E31050"",""qtde"":{e.Item2},""valor"":{e.Item2}}}"))
         api.Postar("Orcamento/InserirEstruturaServicoDeOrcamento", $"{{""EstruturasDeServicoDeOrcamento"":[{estruturas}]}}")
+        api.Executar("INSERT INTO EstruturaOrcaCronograma (Empresa_eoc, Obra_eoc, NumOrca_eoc, Serv_eoc, Item_eoc, Periodo_eoc, Sequencia_eoc, Qtde_eoc) VALUES (31050, 'O3105', 1, 'S3105', '01', '2024-01-01', '1', 4), (31050, 'O3105', 1, 'S21261', '01', '2024-01-01', '1', 4)")
         Dim excluir = Function(sequencia As String) api.Cliente.PostAsync("api/v1/Orcamento/ExcluirEstruturaServicoDeOrcamento", New StringContent(
             $"{{""EstruturasDeServicoDeOrcamento"":[{{{chave},""sequencia"":""{sequencia}""}}]}}", Text.Encoding.UTF8, "application/json")).Result
 
         Assert.Equal(Net.HttpStatusCode.OK, excluir("1").StatusCode)
+        Assert.Equal("1 S21261", CStr(api.Executar("SELECT CAST(COUNT(*) AS VARCHAR(3)) + ' ' + ISNULL(MAX(Serv_eoc), '') FROM EstruturaOrcaCronograma WHERE Empresa_eoc = 31050")))
         Dim sequencias = Function() CStr(api.Executar("SELECT MIN(Sequencia_eo) + ' ' + MAX(Sequencia_eo) + ' ' + CAST(COUNT(*) AS VARCHAR(3)) FROM EstruturaOrca WHERE Obra_eo = 'O3105'"))
         Assert.Equal("10 2.1 3", sequencias())
         For Each sequencia In {"2.1", "2"}
@@ -409,23 +412,6 @@ Public Class OrcamentoTests
             Assert.Contains("A estrutura possui acompanhamento e não poderá ser excluída.", recusada.Content.ReadAsStringAsync().Result)
             Assert.Equal("10 2.1 3", sequencias())
         Next
-    End Sub
-
-    ''' <summary>
-    ''' Deleting a sequence of a budget service's structure takes that service's structure schedule with it; another service of the
-    ''' same item keeps its own.
-    ''' </summary>
-    <Fact>
-    Public Sub EstruturaExcluidaLevaSoOCronogramaDoSeuServico()
-        api.Executar("INSERT INTO Orcamento (Empresa_orc, Obra_orc, Cod_orc, Desc_orc, Calculado_orc) VALUES (21260, 'O2126', 1, 'Torre', 1)")
-        api.Executar("INSERT INTO Planilha (Empresa_pla, Obra_pla, NumOrca_pla, Serv_pla, Item_pla, Qdade_pla) VALUES (21260, 'O2126', 1, 'S21260', '01', 10), (21260, 'O2126', 1, 'S21261', '01', 10)")
-        api.Executar("INSERT INTO EstruturaOrca (Empresa_eo, Obra_eo, NumOrca_eo, Item_eo, Serv_eo, Sequencia_eo, Tipo_eo, Qtde_eo) VALUES (21260, 'O2126', 1, '01', 'S21260', '1', 1, 10), (21260, 'O2126', 1, '01', 'S21261', '1', 1, 10)")
-        api.Executar("INSERT INTO EstruturaOrcaCronograma (Empresa_eoc, Obra_eoc, NumOrca_eoc, Serv_eoc, Item_eoc, Periodo_eoc, Sequencia_eoc, Qtde_eoc) VALUES (21260, 'O2126', 1, 'S21260', '01', '2024-01-01', '1', 4), (21260, 'O2126', 1, 'S21261', '01', '2024-01-01', '1', 4)")
-
-        api.Postar("Orcamento/ExcluirEstruturaServicoDeOrcamento", "{""EstruturasDeServicoDeOrcamento"":[{""empresa"":21260,""obra"":""O2126"",""numOrcamento"":1," &
-            """item"":""01"",""servico"":""S21260"",""sequencia"":""1""}]}")
-
-        Assert.Equal("1 S21261", CStr(api.Executar("SELECT CAST(COUNT(*) AS VARCHAR(3)) + ' ' + ISNULL(MAX(Serv_eoc), '') FROM EstruturaOrcaCronograma WHERE Empresa_eoc = 21260")))
     End Sub
 
     ''' <summary>
