@@ -68,7 +68,8 @@ Public Class FiscalTests
     ''' <summary>
     ''' Accounting entries whose sequence's credits differ from its debits are refused naming the sequence, the date written
     ''' day first or year first, one whose account is not in the company's chart for the year is refused naming the account,
-    ''' and balanced ones in a month whose accounting is closed (closing type 4, a later month) are refused; nothing is written.
+    ''' and balanced ones of two days of a month whose accounting is closed (closing type 4, a later month) are refused with
+    ''' the closing's message once, the month of a company being checked once whatever its number of entries; nothing is written.
     ''' </summary>
     <Fact>
     Public Sub LancamentosDesbalanceadosForaDoPlanoOuEmMesFechadoSaoRecusados()
@@ -79,22 +80,27 @@ Public Class FiscalTests
         api.Executar("INSERT INTO MascaraGeralEmpresa (Empresa_mge, Ano_mge, NumMsc_mge) VALUES (28000, 2024, 28000)")
         api.Executar("INSERT INTO PlanoContas (NumMsc_plc, Ano_plc, Conta_plc, ResCnt_plc, Desc_plc) VALUES (28000, 2024, '1.1.28000', '0', 'Caixa'), (28000, 2024, '2.1.28000', '0', 'Fornecedores')")
         Dim data = "15/05/2024"
+        Dim sequencia = 3
         Dim lancamento = Function(conta As String, acao As String, valor As String) $"<LancamentoFiscal><Empresa>28000</Empresa><Data>{data}</Data><Valor>{valor}</Valor><Conta>{conta}</Conta>" &
-            $"<Acao>{acao}</Acao><Historico>Compra 28000</Historico><Obra>LF28</Obra><NumSequencia>3</NumSequencia><TipoLancamento>0</TipoLancamento><ContaContraPartida/><Doc/><NumCheque/><CategoriaMovimentacaoFinanceira/><IDLanc_LF/><OBS_LF/></LancamentoFiscal>"
-        Dim importar = Function(credito As String, valorCredito As String)
-                           Dim xml = "<Lancamentos xmlns=""http://www.erp.example"">" & lancamento("1.1.28000", "D", "150.25") & lancamento(credito, "C", valorCredito) & "</Lancamentos>"
+            $"<Acao>{acao}</Acao><Historico>Compra 28000</Historico><Obra>LF28</Obra><NumSequencia>{sequencia}</NumSequencia><TipoLancamento>0</TipoLancamento><ContaContraPartida/><Doc/><NumCheque/><CategoriaMovimentacaoFinanceira/><IDLanc_LF/><OBS_LF/></LancamentoFiscal>"
+        Dim par = Function(credito As String, valorCredito As String) lancamento("1.1.28000", "D", "150.25") & lancamento(credito, "C", valorCredito)
+        Dim importar = Function(pares As String)
+                           Dim xml = "<Lancamentos xmlns=""http://www.erp.example"">" & pares & "</Lancamentos>"
                            Dim log = api.Postar("Fiscal/ImportarLancamentosContabeis", Newtonsoft.Json.JsonConvert.SerializeObject(New With {.dadoslacamentos_xml = xml}))
                            Dim campos = XDocument.Parse(CStr(JToken.Parse(log))).Root.Elements().ToDictionary(Function(e) e.Name.LocalName, Function(e) e.Value)
                            Return campos("sucesso") & " " & campos("mensagem").Trim()
                        End Function
 
         Dim desbalanceada = "false *** Somatório de Créditos - Débitos, inconsistentes na sequência de nº 3. ***"
-        Assert.Equal(desbalanceada, importar("2.1.28000", "150.00"))
+        Assert.Equal(desbalanceada, importar(par("2.1.28000", "150.00")))
         data = "2024-05-15"
-        Assert.Equal(desbalanceada, importar("2.1.28000", "150.00"))
-        Assert.StartsWith("false *** A conta 9.9.28000 não está cadastrada para o ano 2024 da empresa 28000. ***", importar("9.9.28000", "150.25"))
+        Assert.Equal(desbalanceada, importar(par("2.1.28000", "150.00")))
+        Assert.StartsWith("false *** A conta 9.9.28000 não está cadastrada para o ano 2024 da empresa 28000. ***", importar(par("9.9.28000", "150.25")))
         api.Executar("INSERT INTO FechaFiscal (Empresa_Fef, Tipo_Fef, Data_Fef, Status_Fef, ContabilSocietario_fef, EncerramentoAtividade_fef) VALUES (28000, 4, '2024-06-01', 1, 0, 0)")
-        Assert.StartsWith("false Já foi feito o fechamento fiscal contábil 05/2024, ou algum mês posterior.", importar("2.1.28000", "150.25"))
+        Dim dia15 = par("2.1.28000", "150.25")
+        data = "2024-05-28"
+        sequencia = 4
+        Assert.Equal("false Já foi feito o fechamento fiscal contábil 05/2024, ou algum mês posterior.", importar(dia15 & par("2.1.28000", "150.25")))
         Assert.Equal(0, CInt(api.Executar("SELECT COUNT(*) FROM LancFiscal WHERE Empresa_lf = 28000")))
     End Sub
 
@@ -162,31 +168,6 @@ Public Class FiscalTests
         Assert.Equal("false", campos("sucesso"))
         Assert.Contains("HISTORICO (É obrigatório, conforme configuração do sistema.)", campos("mensagem"))
         Assert.Equal(0, CInt(api.Executar("SELECT COUNT(*) FROM LancFiscal WHERE Empresa_lf = 32764")))
-    End Sub
-
-    ''' <summary>
-    ''' Balanced accounting entries of two days of one month whose accounting is closed (closing type 4, the next month) are
-    ''' refused with the closing's message once: the month of a company is checked once, whatever its number of entries.
-    ''' </summary>
-    <Fact>
-    Public Sub LancamentosDeUmMesFechadoSaoRecusadosComUmaMensagem()
-        api.Permitir("CLIMPDADOS")
-        api.Executar("INSERT INTO Empresas (Codigo_emp, Desc_emp) VALUES (24501, 'Contabil 24501')")
-        api.Executar("INSERT INTO Obras (Empresa_obr, Cod_obr, Descr_obr) VALUES (24501, 'LF245', 'Sede')")
-        api.Executar("INSERT INTO ObrUsr (Emp_uo, Obr_uo, Usr_uo) VALUES (24501, 'LF245', '')")
-        api.Executar("INSERT INTO MascaraGeralEmpresa (Empresa_mge, Ano_mge, NumMsc_mge) VALUES (24501, 2024, 24501)")
-        api.Executar("INSERT INTO PlanoContas (NumMsc_plc, Ano_plc, Conta_plc, ResCnt_plc, Desc_plc) VALUES (24501, 2024, '1.1.24501', '0', 'Caixa'), (24501, 2024, '2.1.24501', '0', 'Fornecedores')")
-        api.Executar("INSERT INTO FechaFiscal (Empresa_Fef, Tipo_Fef, Data_Fef, Status_Fef, ContabilSocietario_fef, EncerramentoAtividade_fef) VALUES (24501, 4, '2024-06-01', 1, 0, 0)")
-        Dim lancamento = Function(dia As String, sequencia As Integer, conta As String, acao As String) $"<LancamentoFiscal><Empresa>24501</Empresa><Data>2024-05-{dia}</Data><Valor>75</Valor><Conta>{conta}</Conta>" &
-            $"<Acao>{acao}</Acao><Historico>Compra 24501</Historico><Obra>LF245</Obra><NumSequencia>{sequencia}</NumSequencia><TipoLancamento>0</TipoLancamento><ContaContraPartida/><Doc/><NumCheque/><CategoriaMovimentacaoFinanceira/><IDLanc_LF/><OBS_LF/></LancamentoFiscal>"
-        Dim xml = "<Lancamentos xmlns=""http://www.erp.example"">" & lancamento("15", 1, "1.1.24501", "D") & lancamento("15", 1, "2.1.24501", "C") &
-            lancamento("28", 2, "1.1.24501", "D") & lancamento("28", 2, "2.1.24501", "C") & "</Lancamentos>"
-
-        Dim log = api.Postar("Fiscal/ImportarLancamentosContabeis", Newtonsoft.Json.JsonConvert.SerializeObject(New With {.dadoslacamentos_xml = xml}))
-
-        Dim campos = XDocument.Parse(CStr(JToken.Parse(log))).Root.Elements().ToDictionary(Function(e) e.Name.LocalName, Function(e) e.Value)
-        Assert.Equal("false Já foi feito o fechamento fiscal contábil 05/2024, ou algum mês posterior.", campos("sucesso") & " " & campos("mensagem").Trim())
-        Assert.Equal(0, CInt(api.Executar("SELECT COUNT(*) FROM LancFiscal WHERE Empresa_lf = 24501")))
     End Sub
 
     ''' <summary>
