@@ -20,19 +20,26 @@ Public Class EstruturaTests
 
     ''' <summary>
     ''' A new structure gets a code and a header row; an item goes in under a sequence; deleting that sequence takes its
-    ''' row and deleting "0" the whole structure.
+    ''' row with the levels under it, not a sibling whose number begins with the same digits (10 beside 1); a sequence the
+    ''' structure does not hold is refused; deleting "0" takes the whole structure.
     ''' </summary>
     <Fact>
     Public Sub EstruturaComItemInseridaEExcluida()
         api.Permitir("GECODGER")
-        api.Executar("INSERT INTO ItensDeEstrutura (Codigo_cger, Desc_cger, AtInat_cger) VALUES ('E11000', 'Alvenaria', 0)")
+        api.Executar("INSERT INTO ItensDeEstrutura (Codigo_cger, Desc_cger, AtInat_cger) VALUES ('E11000', 'Alvenaria', 0), ('E31030', 'Pavimento 31030', 0)")
 
         Dim codigo = JObject.Parse(api.Postar("Estrutura/InserirEstrutura", "{""descricao"":""Estrutura 11000""}")).Value(Of Integer)("codigoEstrutura")
         api.Postar("Estrutura/InserirItemNaEstrutura", "{""codigoEstrutura"":" & codigo & ",""sequencia"":""1"",""tipoEstrutura"":0,""codigoItem"":""E11000""}")
         Assert.Equal("Estrutura 11000", CStr(api.Executar($"SELECT Descricao_Est FROM Estruturas WHERE CodEstru_Est = {codigo} AND Sequencia_Est = '1' AND CodItem_Est = 'E11000'")))
+        For Each sequencia In {"1.1", "10"}
+            api.Postar("Estrutura/InserirItemNaEstrutura", "{""codigoEstrutura"":" & codigo & ",""sequencia"":""" & sequencia & """,""tipoEstrutura"":0,""codigoItem"":""E31030""}")
+        Next
 
         api.Postar("Estrutura/ExcluirEstrutura", "{""codigoEstrutura"":" & codigo & ",""sequencia"":""1""}")
-        Assert.Equal(1, CInt(api.Executar($"SELECT COUNT(*) FROM Estruturas WHERE CodEstru_Est = {codigo}")))
+        Assert.Equal("0,10 2", api.Executar($"SELECT MIN(Sequencia_Est) + ',' + MAX(Sequencia_Est) + ' ' + CAST(COUNT(*) AS VARCHAR(3)) FROM Estruturas WHERE CodEstru_Est = {codigo}"))
+        Dim resposta = api.Cliente.PostAsync("api/v1/Estrutura/ExcluirEstrutura", New StringContent("{""codigoEstrutura"":" & codigo & ",""sequencia"":""2""}", Text.Encoding.UTF8, "application/json")).Result
+        Assert.Equal(Net.HttpStatusCode.BadRequest, resposta.StatusCode)
+        Assert.Contains("Estrutura não cadastrada. Verifique os dados informados!", resposta.Content.ReadAsStringAsync().Result)
         api.Postar("Estrutura/ExcluirEstrutura", "{""codigoEstrutura"":" & codigo & ",""sequencia"":""0""}")
         Assert.Equal(0, CInt(api.Executar($"SELECT COUNT(*) FROM Estruturas WHERE CodEstru_Est = {codigo}")))
     End Sub
@@ -145,26 +152,6 @@ Public Class EstruturaTests
         Dim aspas = api.Cliente.PostAsync("api/v1/Estrutura/InserirEstrutura", New StringContent("{""descricao"":""Estrutura 'X'""}", Text.Encoding.UTF8, "application/json")).Result
         Assert.Equal(Net.HttpStatusCode.BadRequest, aspas.StatusCode)
         Assert.Contains("A descrição da estrutura não deve conter os caracteres", aspas.Content.ReadAsStringAsync().Result)
-    End Sub
-
-    ''' <summary>
-    ''' Deleting a structure's sequence deletes it with the levels under it, not a sibling whose number begins with the same
-    ''' digits (10 beside 1); a sequence the structure does not hold is refused.
-    ''' </summary>
-    <Fact>
-    Public Sub SequenciaExcluidaComSeusNiveisSemAIrmaDeMesmoInicio()
-        api.Permitir("GECODGER")
-        api.Executar("INSERT INTO ItensDeEstrutura (Codigo_cger, Desc_cger, AtInat_cger) VALUES ('E31030', 'Pavimento 31030', 0)")
-        Dim codigo = JObject.Parse(api.Postar("Estrutura/InserirEstrutura", "{""descricao"":""Estrutura 31030""}")).Value(Of Integer)("codigoEstrutura")
-        For Each sequencia In {"1", "1.1", "10"}
-            api.Postar("Estrutura/InserirItemNaEstrutura", "{""codigoEstrutura"":" & codigo & ",""sequencia"":""" & sequencia & """,""tipoEstrutura"":0,""codigoItem"":""E31030""}")
-        Next
-
-        api.Postar("Estrutura/ExcluirEstrutura", "{""codigoEstrutura"":" & codigo & ",""sequencia"":""1""}")
-        Assert.Equal("0,10", api.Executar($"SELECT MIN(Sequencia_Est) + ',' + MAX(Sequencia_Est) FROM Estruturas WHERE CodEstru_Est = {codigo}"))
-        Dim resposta = api.Cliente.PostAsync("api/v1/Estrutura/ExcluirEstrutura", New StringContent("{""codigoEstrutura"":" & codigo & ",""sequencia"":""2""}", Text.Encoding.UTF8, "application/json")).Result
-        Assert.Equal(Net.HttpStatusCode.BadRequest, resposta.StatusCode)
-        Assert.Contains("Estrutura não cadastrada. Verifique os dados informados!", resposta.Content.ReadAsStringAsync().Result)
     End Sub
 
     ''' <summary>
