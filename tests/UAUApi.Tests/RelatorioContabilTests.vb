@@ -27,7 +27,8 @@ Public Class RelatorioContabilTests
 
     ''' <summary>
     ''' The chart masks of a fiscal year for a user: those linked to a company the user works in (once each, also for one
-    ''' mask or some companies only), and, by period, also those linked to no company; the companies of one of them.
+    ''' mask or some companies only, the user holding two works in the company), and, by period, also those linked to no
+    ''' company; the companies of one of them.
     ''' </summary>
     <Fact>
     Public Sub MascarasEEmpresasDoUsuarioNoAno()
@@ -35,7 +36,7 @@ Public Class RelatorioContabilTests
         api.Executar("INSERT INTO MascaraPlcEmp (Num_msc, Ano_msc, Descr_msc) VALUES (13000, 2024, 'Da 13000'), (13001, 2024, 'De outro usuario'), (13002, 2024, 'Sem empresa'), " &
                      "(13003, 2023, 'Ano anterior'), (13004, 2024, 'Da 13002')")
         api.Executar("INSERT INTO MascaraGeralEmpresa (Empresa_mge, Ano_mge, NumMsc_mge) VALUES (13000, 2024, 13000), (13001, 2024, 13001), (13000, 2023, 13003), (13002, 2024, 13004)")
-        api.Executar("INSERT INTO ObrUsr (Usr_uo, Obr_uo, Emp_uo) VALUES ('U13000', 'A1300', 13000), ('U13000', 'B1300', 13000), ('U13000', 'A1300', 13002), ('U13001', 'A1300', 13001)")
+        api.Executar("INSERT INTO ObrUsr (Usr_uo, Obr_uo, Emp_uo) VALUES ('U13000', 'A1300', 13000), ('U13000', 'B1300', 13000), ('U13000', 'A1300', 13002), ('U13000', 'B1300', 13002), ('U13001', 'A1300', 13001)")
         Dim mascaras = Function(rota As String, json As String) Linhas(api.Postar("RelatorioContabil/" & rota, json)).
             Select(Function(m) CInt(m("Num_msc"))).Where(Function(m) m >= 13000 AndAlso m < 14000).ToArray()
 
@@ -139,18 +140,5 @@ Public Class RelatorioContabilTests
                                         """configura_manual"":false,""grupo"":""1"",""tipo_lancamento"":2,""mes"":12}"))
 
         Assert.Equal({"1 0 -40", "1.1 0 -40"}, contas.Select(Function(c) $"{c("Conta")} {CDec(c("SaldoAnterior"))} {CDec(c("SaldoSocietarioAnterior"))}"))
-    End Sub
-
-    ''' <summary>The masks of some companies come once each, also when the user works in two works of the company.</summary>
-    <Fact>
-    Public Sub MascaraPorEmpresaUmaVezComDuasObras()
-        api.Executar("INSERT INTO Empresas (Codigo_emp, Desc_emp) VALUES (32765, 'Contabil 32765')")
-        api.Executar("INSERT INTO MascaraPlcEmp (Num_msc, Ano_msc, Descr_msc) VALUES (32765, 2024, 'Da 32765')")
-        api.Executar("INSERT INTO MascaraGeralEmpresa (Empresa_mge, Ano_mge, NumMsc_mge) VALUES (32765, 2024, 32765)")
-        api.Executar("INSERT INTO ObrUsr (Usr_uo, Obr_uo, Emp_uo) VALUES ('U32765', 'A7000', 32765), ('U32765', 'B7000', 32765)")
-
-        Dim mascaras = Linhas(api.Postar("RelatorioContabil/ConsultarMascaraPorEmpresa", "{""ano_fiscal"":2024,""usuario"":""U32765"",""empresas"":""32765""}"))
-
-        Assert.Equal({32765}, mascaras.Select(Function(m) CInt(m("Num_msc"))))
     End Sub
 End Class
