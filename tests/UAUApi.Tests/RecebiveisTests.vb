@@ -35,8 +35,9 @@ Public Class RecebiveisTests
     End Sub
 
     ''' <summary>
-    ''' A client's open sales by CPF with their items, instalments by due date, each with its open slip and its active Pix
-    ''' charge; a sale where the client is not the titular comes only when asked for, and QtdeParcelas caps each sale's instalments.
+    ''' A client's open sales by CPF with their items, instalments by due date, each with its open slip (under its own number,
+    ''' also one past the Integer range, as SeuNum_Bol is a BIGINT) and its active Pix charge; a sale where the client is not
+    ''' the titular comes only when asked for, and QtdeParcelas caps each sale's instalments.
     ''' </summary>
     <Fact>
     Public Sub ParcelasECobrancasDasVendasDoCliente()
@@ -48,15 +49,16 @@ Public Class RecebiveisTests
         api.Executar("INSERT INTO ItensVenda (Empresa_itv, Obra_Itv, NumVend_Itv, Produto_Itv, CodPerson_Itv) VALUES (19400, 'RC19', 19400, 19400, 1)")
         api.Executar("INSERT INTO ContasReceber (Empresa_prc, Obra_Prc, NumVend_prc, NumParc_Prc, Tipo_Prc, NumParcGer_Prc, Valor_Prc, Data_Prc) VALUES " &
             "(19400, 'RC19', 19400, 2, 'P', 2, 600, '2031-03-10'), (19400, 'RC19', 19400, 1, 'P', 1, 500, '2031-02-10'), (19400, 'RC19', 19401, 1, 'P', 1, 700, '2031-02-15')")
-        api.Executar("INSERT INTO Boleto (SeuNum_Bol, Banco_Bol, DataVenc_bol, ValDoc_Bol) VALUES (19400, 19400, '2031-02-10', 500)")
-        api.Executar("INSERT INTO RecebAuto (SeuNum_Rea, Banco_Rea, NumParcPrc_Rea, TipoPrc_Rea, NumParcGerPrc_Rea, Empresa_rea, ObraPrc_Rea, NumVendPrc_Rea, Status_Rea) VALUES (19400, 19400, 1, 'P', 1, 19400, 'RC19', 19400, 0)")
+        api.Executar("INSERT INTO Boleto (SeuNum_Bol, Banco_Bol, DataVenc_bol, ValDoc_Bol) VALUES (19400, 19400, '2031-02-10', 500), (3000052310, 32753, '2031-03-10', 600)")
+        api.Executar("INSERT INTO RecebAuto (SeuNum_Rea, Banco_Rea, NumParcPrc_Rea, TipoPrc_Rea, NumParcGerPrc_Rea, Empresa_rea, ObraPrc_Rea, NumVendPrc_Rea, Status_Rea) VALUES " &
+            "(19400, 19400, 1, 'P', 1, 19400, 'RC19', 19400, 0), (3000052310, 32753, 2, 'P', 2, 19400, 'RC19', 19400, 0)")
         api.Executar("INSERT INTO PixTransacaoCob (Txid_Ptc, BancoPixEmissor_ptc, StatusPixCob_Ptc, DataVencimento_Ptc, ValorTotalCob_Ptc) VALUES ('TX19400', 19400, 1, '2031-03-10', 600)")
         api.Executar("INSERT INTO PixTransacaoCobParcelas (Id_Ptc, Obra_Ptcp, NumVend_Ptcp, NumParc_Ptcp, Tipo_Ptcp, NumParcGer_Ptcp, Empresa_Ptcp) SELECT Id_Ptc, 'RC19', 19400, 2, 'P', 2, 19400 FROM PixTransacaoCob WHERE Txid_Ptc = 'TX19400'")
         Dim vendas = Function(extra As String) String.Join(" / ", JArray.Parse(api.Postar("Recebiveis/ParcelasECobrancasDoCliente", "{""Cpf"":""19400194001"",""ValorReajustado"":false" & extra & "}")).
             Select(Function(v) $"{v("Venda")} [{String.Join(",", v("ItensVenda").Select(Function(i) $"{i("Identificador")} {i("DescProduto")}"))}] " &
                 String.Join(",", v("ParcelasVenda").Select(Function(p) $"{p("NumParcela")}:{p("ValorParcela")}{String.Concat(p("BoletoParcela").Select(Function(b) $" bol {b("SeuNumero")}"))}{String.Concat(p("PixParcela").Select(Function(x) $" pix {x("Txid")}"))}"))))
 
-        Assert.Equal("19400 [AP-19400 Apartamento 19400] 1:500 bol 19400,2:600 pix TX19400", vendas(""))
+        Assert.Equal("19400 [AP-19400 Apartamento 19400] 1:500 bol 19400,2:600 bol 3000052310 pix TX19400", vendas(""))
         Assert.Equal("19400 [AP-19400 Apartamento 19400] 1:500 bol 19400 / 19401 [] 1:700", vendas(",""PesquisaPorNaoTitulares"":true,""QtdeParcelas"":1"))
     End Sub
 
@@ -122,19 +124,5 @@ Public Class RecebiveisTests
         Dim parcelas = JArray.Parse(api.Postar("Recebiveis/ParcelasECobrancasDoCliente", "{""Cpf"":""31010310101"",""ValorReajustado"":false}")).Single()("ParcelasVenda")
         Assert.Equal("1: 31010 True True / 2: 31010 True True", String.Join(" / ", parcelas.Select(Function(p) $"{p("NumParcela")}:" &
             String.Concat(p("BoletoParcela").Select(Function(b) $" {b("SeuNumero")} {b("Bolecode")} {b("Agrupado")}")) & String.Concat(p("PixParcela").Select(Function(x) $" pix {x("Txid")}")))))
-    End Sub
-
-    ''' <summary>A slip whose number passes the Integer range (SeuNum_Bol is a BIGINT) comes with its instalment under its own number.</summary>
-    <Fact>
-    Public Sub BoletoDeNumeroLongoVemComAParcela()
-        api.Executar("INSERT INTO Pessoas (Cod_pes, Nome_pes, Cpf_pes) VALUES (52310, 'Cliente 52310', '52310523101')")
-        api.Executar("INSERT INTO Vendas (Empresa_ven, Obra_Ven, Num_Ven, Cliente_Ven, Status_Ven) VALUES (32753, 'RC52', 1, 52310, 0)")
-        api.Executar("INSERT INTO VendaClientes (Empresa_cven, Obra_CVen, Num_CVen, Cliente_CVen, Tipo_cven) VALUES (32753, 'RC52', 1, 52310, 0)")
-        api.Executar("INSERT INTO ContasReceber (Empresa_prc, Obra_Prc, NumVend_prc, NumParc_Prc, Tipo_Prc, NumParcGer_Prc, Valor_Prc, Data_Prc) VALUES (32753, 'RC52', 1, 1, 'P', 1, 500, '2031-02-10')")
-        api.Executar("INSERT INTO Boleto (SeuNum_Bol, Banco_Bol, DataVenc_bol, ValDoc_Bol) VALUES (3000052310, 32753, '2031-02-10', 500)")
-        api.Executar("INSERT INTO RecebAuto (SeuNum_Rea, Banco_Rea, NumParcPrc_Rea, TipoPrc_Rea, NumParcGerPrc_Rea, Empresa_rea, ObraPrc_Rea, NumVendPrc_Rea, Status_Rea) VALUES (3000052310, 32753, 1, 'P', 1, 32753, 'RC52', 1, 0)")
-
-        Dim parcelas = JArray.Parse(api.Postar("Recebiveis/ParcelasECobrancasDoCliente", "{""Cpf"":""52310523101"",""ValorReajustado"":false}")).Single()("ParcelasVenda")
-        Assert.Equal("3000052310", CStr(parcelas.Single()("BoletoParcela").Single()("SeuNumero")))
     End Sub
 End Class
