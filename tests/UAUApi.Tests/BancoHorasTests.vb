@@ -26,8 +26,9 @@ Public Class BancoHorasTests
     ''' <summary>
     ''' An entry posted after the 12th of its month passes the format check (the site's dates are day first) and, for an
     ''' employee of a union whose hour bank is in force for the company, is stored on the employee's record found by
-    ''' company, work and registration: the next sequence, its type, hours and minutes, and the union's bank. A rescission
-    ''' of February, never reverted, does not refuse this entry of May.
+    ''' company, work and registration: the next sequence, its type, hours and minutes, and the union's bank in force in the
+    ''' month (of a bank from January to June and another since July, the first). A rescission of February, never reverted,
+    ''' does not refuse this entry of May.
     ''' </summary>
     <Fact>
     Public Sub LancamentoDoDiaVinteGravadoNoRegistroDoFuncionario()
@@ -36,7 +37,7 @@ Public Class BancoHorasTests
         api.Executar("INSERT INTO EmpRH (Empresa_erh, DataUltMes_erh) VALUES (32400, '2024-04-01')")
         api.Executar("INSERT INTO CapacitacaoRH (Num_CapRH, CodPes_CapRH, Empresa_CapRH, Obra_CapRH, MatFunc_CapRH, CodPesSind_CapRh, CodSitF_CapRH, DtAdimissao_CapRH) " &
                      "VALUES (32401, 32400, 32400, 'BH324', '32400', 32402, '0', '2024-01-02')")
-        api.Executar("INSERT INTO BancoHoraSindicato (CodBch_bhs, CodSind_bhs, CodEmp_bhs, DataInicio_bhs) VALUES (32403, 32402, 32400, '2024-01-01')")
+        api.Executar("INSERT INTO BancoHoraSindicato (CodBch_bhs, CodSind_bhs, CodEmp_bhs, DataInicio_bhs, DataTermino_bhs) VALUES (32403, 32402, 32400, '2024-01-01', '2024-06-30'), (45004, 32402, 32400, '2024-07-01', NULL)")
         api.Executar("INSERT INTO CapRHBancoHoras (NumSeq_CapRhBH, NumCapRh_CapRhBH, DataFolha_CapRhBH, TipoLanc_CapRhBH, Quantidade_CapRhBH) VALUES (1, 32401, '2024-04-01', 1, 1)")
         api.Executar("INSERT INTO Rescisao (NumCapRH_Res, Num_Res, DataRescisao_Res, Complementar_Res) VALUES (32401, 1, '2024-02-15', 0)")
 
@@ -47,7 +48,7 @@ Public Class BancoHorasTests
         Assert.Equal(HttpStatusCode.OK, resposta.StatusCode)
         Assert.Equal(2.5, CDbl(api.Executar("SELECT Quantidade_CapRhBH FROM CapRHBancoHoras WHERE NumCapRh_CapRhBH = 32401 AND NumSeq_CapRhBH = 2 AND TipoLanc_CapRhBH = 0 " &
             "AND HorasLanc_CapRhBH = 2 AND MinutosLanc_CapRhBH = 30")))
-        Assert.Equal(api.Executar("SELECT Num_bhs FROM BancoHoraSindicato WHERE CodSind_bhs = 32402"), api.Executar("SELECT NumBhs_CapRhBH FROM CapRHBancoHoras WHERE NumCapRh_CapRhBH = 32401 AND NumSeq_CapRhBH = 2"))
+        Assert.Equal(api.Executar("SELECT Num_bhs FROM BancoHoraSindicato WHERE CodSind_bhs = 32402 AND CodBch_bhs = 32403"), api.Executar("SELECT NumBhs_CapRhBH FROM CapRHBancoHoras WHERE NumCapRh_CapRhBH = 32401 AND NumSeq_CapRhBH = 2"))
     End Sub
 
     ''' <summary>
@@ -103,25 +104,6 @@ Public Class BancoHorasTests
         Assert.Equal(HttpStatusCode.BadRequest, resposta.StatusCode)
         Assert.Contains("A quantidade de horas lançadas ultrapassou o limite de horas cadastrado para o banco de horas.", resposta.Content.ReadAsStringAsync().Result)
         Assert.Equal(0, CInt(api.Executar("SELECT COUNT(*) FROM CapRHBancoHoras WHERE NumCapRh_CapRhBH = 55001")))
-    End Sub
-
-    ''' <summary>
-    ''' An entry of May 2024 of an employee admitted on 10 May, whose union had a bank from January to June 2024 and has another
-    ''' since July, is stored under the bank in force in May, the first one.
-    ''' </summary>
-    <Fact>
-    Public Sub LancamentoNoBancoDoSindicatoVigenteNoMesEAnteriorAoUltimo()
-        api.Permitir("FLMOVBANCOHORA")
-        api.Executar("INSERT INTO Pessoas (Cod_pes, Nome_pes) VALUES (45000, 'BIA DO BANCO')")
-        api.Executar("INSERT INTO EmpRH (Empresa_erh, DataUltMes_erh) VALUES (32751, '2024-04-01')")
-        api.Executar("INSERT INTO CapacitacaoRH (Num_CapRH, CodPes_CapRH, Empresa_CapRH, Obra_CapRH, MatFunc_CapRH, CodPesSind_CapRh, CodSitF_CapRH, DtAdimissao_CapRH) " &
-                     "VALUES (45001, 45000, 32751, 'BH450', '4500', 45002, '0', '2024-05-10')")
-        api.Executar("INSERT INTO BancoHoraSindicato (CodBch_bhs, CodSind_bhs, CodEmp_bhs, DataInicio_bhs, DataTermino_bhs) VALUES (45003, 45002, 32751, '2024-01-01', '2024-06-30'), (45004, 45002, 32751, '2024-07-01', NULL)")
-
-        api.Postar("BancoHoras/LancarBancoHorasFuncionario", "{""ListaBancoHoras"":[{""Empresa"":32751,""Obra"":""BH450"",""Tipo"":0,""Matricula"":4500,""MesFolha"":""01/05/2024""," &
-            """HorasMinutosLanc"":""02:30"",""DataLancamento"":""2024-05-20T08:00:00""}]}")
-
-        Assert.Equal(45003, CInt(api.Executar("SELECT CodBch_bhs FROM BancoHoraSindicato INNER JOIN CapRHBancoHoras ON NumBhs_CapRhBH = Num_bhs WHERE NumCapRh_CapRhBH = 45001")))
     End Sub
 
     ''' <summary>In a bank limited to 02:00, a 01:00 entry of an employee with no hours in the month passes though a colleague already has 01:30 there, and the colleague's own 01:00 more is refused.</summary>
