@@ -20,18 +20,20 @@ Public Class RotinasGeraisTests
     End Sub
 
     ''' <summary>
-    ''' A general query saved with a numeric parameter (written &lt;codigo&gt; in its SQL) answers with the rows of the
-    ''' value the parameter is given when it runs.
+    ''' A general query saved with numeric parameters (written &lt;codigo&gt; and &lt;codigofinal&gt; in its SQL) answers with
+    ''' the rows of the values the parameters are given when it runs, each the value sent after its own name, even when
+    ''' another parameter's name begins with it and is sent first.
     ''' </summary>
     <Fact>
     Public Sub ConsultaGeralGravadaRodaComOValorDoParametro()
         api.Permitir("GECONSGER")
-        api.Executar("INSERT INTO Pessoas (Cod_pes, Nome_pes) VALUES (61, 'Gil')")
-        Dim numero = api.Postar("RotinasGerais/InserirConsultaGeral", "{""ClausulaSql"":""SELECT Cod_pes, Nome_pes FROM Pessoas WHERE Cod_pes = <codigo>""," &
-            """Descricao"":""Pessoa"",""CodigoPasta"":""01"",""Status"":0,""Parametros"":[{""Parametro"":""codigo"",""Descricao"":""Código""," &
-            """Tipo"":3,""Origem"":0,""Restrito"":0,""MultiSelecao"":0,""Valor"":""1""}]}")
-        Dim linhas = JArray.Parse(api.Postar("RotinasGerais/ExecutarConsultaGeral", $"{{""Id"":{numero},""Personalizado"":1,""Parameters"":[""codigo"",""61""]}}"))
-        Assert.Equal("Gil", linhas.Single().Value(Of String)("Nome_pes"))
+        api.Executar("INSERT INTO Pessoas (Cod_pes, Nome_pes) VALUES (20200, 'Pessoa 20200'), (20201, 'Pessoa 20201'), (20202, 'Pessoa 20202')")
+        Dim numero = api.Postar("RotinasGerais/InserirConsultaGeral", "{""ClausulaSql"":""SELECT Nome_pes FROM Pessoas WHERE Cod_pes BETWEEN <codigo> AND <codigofinal> ORDER BY Cod_pes""," &
+            """Descricao"":""Pessoas 20200"",""CodigoPasta"":""01"",""Status"":0,""Parametros"":[" &
+            "{""Parametro"":""codigo"",""Descricao"":""Código inicial"",""Tipo"":3,""Origem"":0,""Restrito"":0,""MultiSelecao"":0,""Valor"":""1""}," &
+            "{""Parametro"":""codigofinal"",""Descricao"":""Código final"",""Tipo"":3,""Origem"":0,""Restrito"":0,""MultiSelecao"":0,""Valor"":""1""}]}")
+        Dim linhas = JArray.Parse(api.Postar("RotinasGerais/ExecutarConsultaGeral", $"{{""Id"":{numero},""Personalizado"":1,""Parameters"":[""codigofinal"",""20202"",""codigo"",""20200""]}}"))
+        Assert.Equal({"Pessoa 20200", "Pessoa 20201", "Pessoa 20202"}, linhas.Select(Function(l) CStr(l("Nome_pes"))))
     End Sub
 
     Private Function Tabela(rota As String, json As String) As IEnumerable(Of JToken)
@@ -124,23 +126,6 @@ Public Class RotinasGeraisTests
         Assert.Contains("O valor de <codigo> deve ser inserido", executar(""))
         Assert.Contains("Verifique os parâmetros da requisição.", executar("""codigo"",""31610; DELETE FROM Pessoas WHERE Cod_pes = 31610"""))
         Assert.Equal("Gil 31610", CStr(api.Executar("SELECT Nome_pes FROM Pessoas WHERE Cod_pes = 31610")))
-    End Sub
-
-    ''' <summary>
-    ''' Each parameter of a saved general query takes the value sent after its own name, even when another parameter's name
-    ''' begins with it and is sent first (&lt;codigo&gt; and &lt;codigofinal&gt;).
-    ''' </summary>
-    <Fact>
-    Public Sub ConsultaGeralParametroTomaOValorDoSeuProprioNome()
-        api.Permitir("GECONSGER")
-        api.Executar("INSERT INTO Pessoas (Cod_pes, Nome_pes) VALUES (20200, 'Pessoa 20200'), (20201, 'Pessoa 20201'), (20202, 'Pessoa 20202')")
-        Dim numero = api.Postar("RotinasGerais/InserirConsultaGeral", "{""ClausulaSql"":""SELECT Nome_pes FROM Pessoas WHERE Cod_pes BETWEEN <codigo> AND <codigofinal> ORDER BY Cod_pes""," &
-            """Descricao"":""Pessoas 20200"",""CodigoPasta"":""01"",""Status"":0,""Parametros"":[" &
-            "{""Parametro"":""codigo"",""Descricao"":""Código inicial"",""Tipo"":3,""Origem"":0,""Restrito"":0,""MultiSelecao"":0,""Valor"":""1""}," &
-            "{""Parametro"":""codigofinal"",""Descricao"":""Código final"",""Tipo"":3,""Origem"":0,""Restrito"":0,""MultiSelecao"":0,""Valor"":""1""}]}")
-
-        Dim linhas = JArray.Parse(api.Postar("RotinasGerais/ExecutarConsultaGeral", $"{{""Id"":{numero},""Personalizado"":1,""Parameters"":[""codigofinal"",""20202"",""codigo"",""20200""]}}"))
-        Assert.Equal({"Pessoa 20200", "Pessoa 20201", "Pessoa 20202"}, linhas.Select(Function(l) CStr(l("Nome_pes"))))
     End Sub
 
     ''' <summary>
