@@ -35,9 +35,10 @@ Public Class RecebiveisTests
     End Sub
 
     ''' <summary>
-    ''' A client's open sales by CPF with their items, instalments by due date, each with its open slip (under its own number,
-    ''' also one past the Integer range, as SeuNum_Bol is a BIGINT) and its active Pix charge; a sale where the client is not
-    ''' the titular comes only when asked for, and QtdeParcelas caps each sale's instalments.
+    ''' A client's open sales by CPF with their items, instalments by due date, each with its open slips (under their own
+    ''' number, also one past the Integer range, as SeuNum_Bol is a BIGINT; a settled one, Status_Rea not 0, left out; one with
+    ''' a Pix part told as such, and one of two instalments as grouped) and its active Pix charge (one of another status left
+    ''' out); a sale where the client is not the titular comes only when asked for, and QtdeParcelas caps each sale's instalments.
     ''' </summary>
     <Fact>
     Public Sub ParcelasECobrancasDasVendasDoCliente()
@@ -49,17 +50,20 @@ Public Class RecebiveisTests
         api.Executar("INSERT INTO ItensVenda (Empresa_itv, Obra_Itv, NumVend_Itv, Produto_Itv, CodPerson_Itv) VALUES (19400, 'RC19', 19400, 19400, 1)")
         api.Executar("INSERT INTO ContasReceber (Empresa_prc, Obra_Prc, NumVend_prc, NumParc_Prc, Tipo_Prc, NumParcGer_Prc, Valor_Prc, Data_Prc) VALUES " &
             "(19400, 'RC19', 19400, 2, 'P', 2, 600, '2031-03-10'), (19400, 'RC19', 19400, 1, 'P', 1, 500, '2031-02-10'), (19400, 'RC19', 19401, 1, 'P', 1, 700, '2031-02-15')")
-        api.Executar("INSERT INTO Boleto (SeuNum_Bol, Banco_Bol, DataVenc_bol, ValDoc_Bol) VALUES (19400, 19400, '2031-02-10', 500), (3000052310, 32753, '2031-03-10', 600)")
+        api.Executar("INSERT INTO Boleto (SeuNum_Bol, Banco_Bol, DataVenc_bol, ValDoc_Bol) VALUES (19400, 19400, '2031-02-10', 500), (3000052310, 32753, '2031-03-10', 600), " &
+            "(31010, 31010, '2031-02-10', 1100), (31011, 31010, '2031-02-10', 500)")
+        api.Executar("INSERT INTO BoletoHibrido (Banco_bhc, SeuNum_bhc, PixCopiaCola_bhc) VALUES (31010, 31010, 'pix')")
         api.Executar("INSERT INTO RecebAuto (SeuNum_Rea, Banco_Rea, NumParcPrc_Rea, TipoPrc_Rea, NumParcGerPrc_Rea, Empresa_rea, ObraPrc_Rea, NumVendPrc_Rea, Status_Rea) VALUES " &
-            "(19400, 19400, 1, 'P', 1, 19400, 'RC19', 19400, 0), (3000052310, 32753, 2, 'P', 2, 19400, 'RC19', 19400, 0)")
-        api.Executar("INSERT INTO PixTransacaoCob (Txid_Ptc, BancoPixEmissor_ptc, StatusPixCob_Ptc, DataVencimento_Ptc, ValorTotalCob_Ptc) VALUES ('TX19400', 19400, 1, '2031-03-10', 600)")
-        api.Executar("INSERT INTO PixTransacaoCobParcelas (Id_Ptc, Obra_Ptcp, NumVend_Ptcp, NumParc_Ptcp, Tipo_Ptcp, NumParcGer_Ptcp, Empresa_Ptcp) SELECT Id_Ptc, 'RC19', 19400, 2, 'P', 2, 19400 FROM PixTransacaoCob WHERE Txid_Ptc = 'TX19400'")
+            "(19400, 19400, 1, 'P', 1, 19400, 'RC19', 19400, 0), (3000052310, 32753, 2, 'P', 2, 19400, 'RC19', 19400, 0), " &
+            "(31010, 31010, 1, 'P', 1, 19400, 'RC19', 19400, 0), (31010, 31010, 2, 'P', 2, 19400, 'RC19', 19400, 0), (31011, 31010, 1, 'P', 1, 19400, 'RC19', 19400, 1)")
+        api.Executar("INSERT INTO PixTransacaoCob (Txid_Ptc, BancoPixEmissor_ptc, StatusPixCob_Ptc, DataVencimento_Ptc, ValorTotalCob_Ptc) VALUES ('TX19400', 19400, 1, '2031-03-10', 600), ('TX31010', 31010, 2, '2031-03-10', 600)")
+        api.Executar("INSERT INTO PixTransacaoCobParcelas (Id_Ptc, Obra_Ptcp, NumVend_Ptcp, NumParc_Ptcp, Tipo_Ptcp, NumParcGer_Ptcp, Empresa_Ptcp) SELECT Id_Ptc, 'RC19', 19400, 2, 'P', 2, 19400 FROM PixTransacaoCob WHERE Txid_Ptc IN ('TX19400', 'TX31010')")
         Dim vendas = Function(extra As String) String.Join(" / ", JArray.Parse(api.Postar("Recebiveis/ParcelasECobrancasDoCliente", "{""Cpf"":""19400194001"",""ValorReajustado"":false" & extra & "}")).
             Select(Function(v) $"{v("Venda")} [{String.Join(",", v("ItensVenda").Select(Function(i) $"{i("Identificador")} {i("DescProduto")}"))}] " &
-                String.Join(",", v("ParcelasVenda").Select(Function(p) $"{p("NumParcela")}:{p("ValorParcela")}{String.Concat(p("BoletoParcela").Select(Function(b) $" bol {b("SeuNumero")}"))}{String.Concat(p("PixParcela").Select(Function(x) $" pix {x("Txid")}"))}"))))
+                String.Join(",", v("ParcelasVenda").Select(Function(p) $"{p("NumParcela")}:{p("ValorParcela")}{String.Concat(p("BoletoParcela").Select(Function(b) $" bol {b("SeuNumero")} {b("Bolecode")} {b("Agrupado")}"))}{String.Concat(p("PixParcela").Select(Function(x) $" pix {x("Txid")}"))}"))))
 
-        Assert.Equal("19400 [AP-19400 Apartamento 19400] 1:500 bol 19400,2:600 bol 3000052310 pix TX19400", vendas(""))
-        Assert.Equal("19400 [AP-19400 Apartamento 19400] 1:500 bol 19400 / 19401 [] 1:700", vendas(",""PesquisaPorNaoTitulares"":true,""QtdeParcelas"":1"))
+        Assert.Equal("19400 [AP-19400 Apartamento 19400] 1:500 bol 19400 False False bol 31010 True True,2:600 bol 31010 True True bol 3000052310 False False pix TX19400", vendas(""))
+        Assert.Equal("19400 [AP-19400 Apartamento 19400] 1:500 bol 19400 False False bol 31010 True True / 19401 [] 1:700", vendas(",""PesquisaPorNaoTitulares"":true,""QtdeParcelas"":1"))
     End Sub
 
     ''' <summary>
@@ -101,28 +105,5 @@ Public Class RecebiveisTests
         Assert.Contains("O meio de preferencial de recebimento informado não está ativo ou não existe.", alterar(1, meio("Cheque 28300")))
         Assert.Contains("Não existe parcela em contas a receber com os parâmetros informados.", alterar(2, meio("Deposito 28300")))
         Assert.Equal(meio("Deposito 28300"), CInt(api.Executar("SELECT NumMdrPreferencial_prc FROM ContasReceber WHERE Empresa_prc = 28300")))
-    End Sub
-
-    ''' <summary>
-    ''' A client's instalments come only with their open slips (a slip settled, Status_Rea not 0, is left out) and their active Pix
-    ''' charges (another status, left out); a slip with a Pix part is told as such, and one slip of two instalments as grouped.
-    ''' </summary>
-    <Fact>
-    Public Sub SoBoletosEmAbertoEPixAtivosVemComAsParcelas()
-        api.Executar("INSERT INTO Pessoas (Cod_pes, Nome_pes, Cpf_pes) VALUES (31010, 'Cliente 31010', '31010310101')")
-        api.Executar("INSERT INTO Vendas (Empresa_ven, Obra_Ven, Num_Ven, Cliente_Ven, Status_Ven) VALUES (31010, 'RC31', 1, 31010, 0)")
-        api.Executar("INSERT INTO VendaClientes (Empresa_cven, Obra_CVen, Num_CVen, Cliente_CVen, Tipo_cven) VALUES (31010, 'RC31', 1, 31010, 0)")
-        api.Executar("INSERT INTO ContasReceber (Empresa_prc, Obra_Prc, NumVend_prc, NumParc_Prc, Tipo_Prc, NumParcGer_Prc, Valor_Prc, Data_Prc) VALUES " &
-            "(31010, 'RC31', 1, 1, 'P', 1, 500, '2031-02-10'), (31010, 'RC31', 1, 2, 'P', 2, 600, '2031-03-10')")
-        api.Executar("INSERT INTO Boleto (SeuNum_Bol, Banco_Bol, DataVenc_bol, ValDoc_Bol) VALUES (31010, 31010, '2031-02-10', 1100), (31011, 31010, '2031-02-10', 500)")
-        api.Executar("INSERT INTO BoletoHibrido (Banco_bhc, SeuNum_bhc, PixCopiaCola_bhc) VALUES (31010, 31010, 'pix')")
-        api.Executar("INSERT INTO RecebAuto (SeuNum_Rea, Banco_Rea, NumParcPrc_Rea, TipoPrc_Rea, NumParcGerPrc_Rea, Empresa_rea, ObraPrc_Rea, NumVendPrc_Rea, Status_Rea) VALUES " &
-            "(31010, 31010, 1, 'P', 1, 31010, 'RC31', 1, 0), (31010, 31010, 2, 'P', 2, 31010, 'RC31', 1, 0), (31011, 31010, 1, 'P', 1, 31010, 'RC31', 1, 1)")
-        api.Executar("INSERT INTO PixTransacaoCob (Txid_Ptc, BancoPixEmissor_ptc, StatusPixCob_Ptc, DataVencimento_Ptc, ValorTotalCob_Ptc) VALUES ('TX31010', 31010, 2, '2031-03-10', 600)")
-        api.Executar("INSERT INTO PixTransacaoCobParcelas (Id_Ptc, Obra_Ptcp, NumVend_Ptcp, NumParc_Ptcp, Tipo_Ptcp, NumParcGer_Ptcp, Empresa_Ptcp) SELECT Id_Ptc, 'RC31', 1, 2, 'P', 2, 31010 FROM PixTransacaoCob WHERE Txid_Ptc = 'TX31010'")
-
-        Dim parcelas = JArray.Parse(api.Postar("Recebiveis/ParcelasECobrancasDoCliente", "{""Cpf"":""31010310101"",""ValorReajustado"":false}")).Single()("ParcelasVenda")
-        Assert.Equal("1: 31010 True True / 2: 31010 True True", String.Join(" / ", parcelas.Select(Function(p) $"{p("NumParcela")}:" &
-            String.Concat(p("BoletoParcela").Select(Function(b) $" {b("SeuNumero")} {b("Bolecode")} {b("Agrupado")}")) & String.Concat(p("PixParcela").Select(Function(x) $" pix {x("Txid")}")))))
     End Sub
 End Class
