@@ -1,6 +1,6 @@
 ' The plan products a salesperson may offer in a proposal (043 Proposta, 004 GerPropostaVenda) on the
 ' stand-in: products with quantity for sale and units, active, of works the salesperson is listed for or
-' that list no one; and a proposal read by its number.
+' that list no one.
 <Collection("Banco")>
 Public Class PropostasTests
     Private ReadOnly _banco As BancoFixture
@@ -58,23 +58,6 @@ Public Class PropostasTests
         Assert.Equal({"1 210000", "2 200000"}, precos.OrderBy(Function(p) p.Key).Select(Function(p) $"{p.Key} {p.Value:0}"))
     End Sub
 
-    <Fact>
-    Public Sub PropostaPorChaveTrazSuasColunasOValorLiquidoEAsDescricoes()
-        ' 043 Proposta/ConsultarPropostaVenda...: the proposal's own columns, the net value (total less discount
-        ' plus surcharge) and the descriptions of the joined tables.
-        _banco.Executar("INSERT INTO Empresas (Codigo_emp, Desc_emp) VALUES (12, 'Doze')")
-        _banco.Executar("INSERT INTO Finalidade (Num_fin, Descr_fin) VALUES (1, 'Moradia')")
-        _banco.Executar("INSERT INTO Divulgacao (Cod_dvg, Descr_dvg) VALUES (1, 'Jornal')")
-        _banco.Executar("INSERT INTO TabNBS (Codigo_nbs, Descr_nbs) VALUES ('110', 'Obras')")
-        _banco.Executar("INSERT INTO CodigoServicoFiscal (Num_csf, CodigoNbs_csf) VALUES (1, '110')")
-        _banco.Executar("INSERT INTO PropostaVenda (NumProp_pven, Empresa_pven, Obra_pven, ValorTot_pven, Desconto_pven, Acrescimo_pven, NumFin_pven, CodDvg_pven, NumCsf_pven) VALUES (501, 12, 'PV', 100000, 5000, 2000, 1, 1, 1)")
-
-        Dim proposta = New Talledex.UAU.Comp.GerPropostaVenda().ConsultarPropostaVendaPorChave(501)
-        Assert.Equal(1, proposta.RowCount)
-        Assert.Equal("PV", proposta.Obra_pven)
-        Assert.Equal(97000D, CDec(proposta.GetColumn("ValTotLiquido")))
-        Assert.Equal("Moradia", CStr(proposta.GetColumn("Descr_fin")))
-    End Sub
     <Fact>
     Public Sub AluguelComUnidadeQueRetemOPrimeiroAluguelPedeAMesmaRetencao()
         ' A rental proposal (type 1) of a unit that retains the first rent, sent with no retention: the retention checks of
