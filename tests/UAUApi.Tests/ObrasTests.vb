@@ -9,14 +9,14 @@ Public Class ObrasTests
         Me.api = api
     End Sub
 
-    ''' <summary>The active works are answered with their data; an inactive one is left out.</summary>
+    ''' <summary>The active works are answered with their data, their CEI too; an inactive one is left out.</summary>
     <Fact>
     Public Sub ObrasAtivasDeixamForaAsInativas()
         api.Executar("INSERT INTO Empresas (Codigo_emp, Desc_emp) VALUES (8080, 'Oito mil e oitenta')")
-        api.Executar("INSERT INTO Obras (Empresa_obr, Cod_obr, Descr_obr, AtInat_obr) VALUES (8080, 'A8080', 'Torre Norte', 0), (8080, 'B8080', 'Torre Sul', 1)")
+        api.Executar("INSERT INTO Obras (Empresa_obr, Cod_obr, Descr_obr, AtInat_obr, CEI_obr) VALUES (8080, 'A8080', 'Torre Norte', 0, '510012345678'), (8080, 'B8080', 'Torre Sul', 1, '')")
 
         Dim obras = JArray.Parse(api.Postar("Obras/ObterObrasAtivas", "{}")).Where(Function(o) CInt(o("Empresa_obr")) = 8080)
-        Assert.Equal({"A8080 Torre Norte"}, obras.Select(Function(o) CStr(o("Cod_obr")) & " " & CStr(o("Descr_obr"))))
+        Assert.Equal({"A8080 Torre Norte 510012345678"}, obras.Select(Function(o) CStr(o("Cod_obr")) & " " & CStr(o("Descr_obr")) & " " & CStr(o("CEI_obr"))))
     End Sub
 
     ''' <summary>A work read by its company and code comes with its data; a code longer than five characters is answered with the reason.</summary>
@@ -60,15 +60,5 @@ Public Class ObrasTests
     <Fact>
     Public Sub ObraInexistenteSemMesesAbertos()
         Assert.Empty(JArray.Parse(api.Postar("Obras/ObterMesesAbertosPorEmpresaObra", "{""empresaObra"":""31200|OX312""}")))
-    End Sub
-
-    ''' <summary>An active work is answered with its CEI.</summary>
-    <Fact>
-    Public Sub ObraAtivaComSeuCEI()
-        api.Executar("INSERT INTO Empresas (Codigo_emp, Desc_emp) VALUES (32766, 'Obras 32766')")
-        api.Executar("INSERT INTO Obras (Empresa_obr, Cod_obr, Descr_obr, AtInat_obr, CEI_obr) VALUES (32766, 'C7000', 'Com CEI', 0, '510012345678')")
-
-        Dim obras = JArray.Parse(api.Postar("Obras/ObterObrasAtivas", "{}")).Where(Function(o) CInt(o("Empresa_obr")) = 32766)
-        Assert.Equal({"C7000 510012345678"}, obras.Select(Function(o) CStr(o("Cod_obr")) & " " & CStr(o("CEI_obr"))))
     End Sub
 End Class
