@@ -10,7 +10,8 @@ Public Class ContabilTests
 
     ''' <summary>
     ''' The balances of a company's accounts up to a month: the debits and credits of each month of that year up to
-    ''' it, summed by account; later months and the entry types asked to be left out do not count.
+    ''' it, summed by account; later months and the entry types asked to be left out do not count. The month asked by a
+    ''' day after the 12th (its last, 31 March) gives the same balances as by its 1st.
     ''' </summary>
     <Fact>
     Public Sub SaldoDeContasSomaDebitosECreditosAteOMes()
@@ -20,9 +21,11 @@ Public Class ContabilTests
         api.Executar("INSERT INTO LancFiscal (Empresa_lf, Num_lf, Conta_lf, Acao_lf, Valor_lf, MesFisc_lf, Ano_lf, Tipo_lf) VALUES (3, 4, '1.1', 'D', 70, '2024-04-01', 2024, 1)")
         api.Executar("INSERT INTO LancFiscal (Empresa_lf, Num_lf, Conta_lf, Acao_lf, Valor_lf, MesFisc_lf, Ano_lf, Tipo_lf) VALUES (3, 5, '1.1', 'C', 90, '2024-02-01', 2024, 9)")
 
-        Dim texto = api.Postar("Contabil/ConsultarSaldoDeContas", "{""Empresa"":3,""MesAno"":""2024-03-01"",""Tipo"":""9""}")
-        Assert.Equal({"1.1 D 50 03/2024", "1.1 C 15 02/2024"}, JArray.Parse(texto).Select(
-            Function(s) $"{s("Conta")} {s("CreditoDebito")} {CDec(s("Valor"))} {CDate(s("Mes")):MM/yyyy}"))
+        For Each mesAno In {"2024-03-01", "2024-03-31"}
+            Dim texto = api.Postar("Contabil/ConsultarSaldoDeContas", "{""Empresa"":3,""MesAno"":""" & mesAno & """,""Tipo"":""9""}")
+            Assert.Equal({"1.1 D 50 03/2024", "1.1 C 15 02/2024"}, JArray.Parse(texto).Select(
+                Function(s) $"{s("Conta")} {s("CreditoDebito")} {CDec(s("Valor"))} {CDate(s("Mes")):MM/yyyy}"))
+        Next
     End Sub
 
     ''' <summary>
@@ -89,14 +92,5 @@ Public Class ContabilTests
         Dim saldos = JArray.Parse(api.Postar("Contabil/ConsultarSaldoDeContas", "{""Empresa"":31200,""MesAno"":""2024-03-01"",""Tipo"":""9""}"))
         Assert.Equal({"1.1 D 10 03/2024", "2.1 C 7 02/2024", "2.1 D 4 02/2024"}, saldos.Select(
             Function(s) $"{s("Conta")} {s("CreditoDebito")} {CDec(s("Valor"))} {CDate(s("Mes")):MM/yyyy}").OrderBy(Function(s) s))
-    End Sub
-
-    ''' <summary>A month asked by a day after the 12th (its last, 31 March) gives that month's balances, as its 1st does.</summary>
-    <Fact>
-    Public Sub SaldoDeContasPeloUltimoDiaDoMes()
-        api.Executar("INSERT INTO LancFiscal (Empresa_lf, Num_lf, Conta_lf, Acao_lf, Valor_lf, MesFisc_lf, Ano_lf, Tipo_lf) VALUES (32750, 45000, '1.1', 'D', 10, '2024-03-01', 2024, 1), (32750, 45001, '1.1', 'D', 5, '2024-04-01', 2024, 1)")
-
-        Dim saldos = JArray.Parse(api.Postar("Contabil/ConsultarSaldoDeContas", "{""Empresa"":32750,""MesAno"":""2024-03-31"",""Tipo"":""9""}"))
-        Assert.Equal({"1.1 D 10 03/2024"}, saldos.Select(Function(s) $"{s("Conta")} {s("CreditoDebito")} {CDec(s("Valor"))} {CDate(s("Mes")):MM/yyyy}"))
     End Sub
 End Class
