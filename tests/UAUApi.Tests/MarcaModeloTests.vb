@@ -17,7 +17,7 @@ Public Class MarcaModeloTests
         Assert.Equal({"CAT2001"}, linhas.Select(Function(l) CStr(l("Codigo_marc"))))
     End Sub
 
-    ''' <summary>A brand saved as an inclusion (8) is added, saved as an alteration (16) is changed, and then deleted.</summary>
+    ''' <summary>A brand saved as an inclusion (8) is added, saved as an alteration (16) is changed, and then deleted; one sent with its operation named (Inclusao) is added too.</summary>
     <Fact>
     Public Sub MarcaEIncluidaAlteradaEExcluida()
         For Each gravacao In {(8, "Volvo"), (16, "Volvo 11000")}
@@ -28,6 +28,9 @@ Public Class MarcaModeloTests
         api.Postar("MarcaModelo/ExcluirMarca", "{""codigo_marca"":""M11000""}")
 
         Assert.Equal(0, CInt(api.Executar("SELECT COUNT(*) FROM MarcaModelo WHERE Codigo_marc = 'M11000'")))
+
+        api.Postar("MarcaModelo/GravarMarca", "{""tipo_operacao"":""Inclusao"",""dados_marca"":{""codigo_marc"":""M65120"",""desc_marc"":""Liebherr""}}")
+        Assert.Equal("Liebherr", CStr(api.Executar("SELECT Desc_marc FROM MarcaModelo WHERE Codigo_marc = 'M65120'")))
     End Sub
 
     ''' <summary>
@@ -71,13 +74,5 @@ Public Class MarcaModeloTests
         api.Postar("MarcaModelo/ExcluirMarca", "{""codigo_marca"":""M70000""}")
 
         Assert.Equal(0, CInt(api.Executar("SELECT COUNT(*) FROM MarcaModelo WHERE Codigo_marc = 'M70000'")))
-    End Sub
-
-    ''' <summary>A brand sent with its operation named (Inclusao) is added, as with the code 8.</summary>
-    <Fact>
-    Public Sub MarcaComOperacaoPeloNomeEIncluida()
-        api.Postar("MarcaModelo/GravarMarca", "{""tipo_operacao"":""Inclusao"",""dados_marca"":{""codigo_marc"":""M65120"",""desc_marc"":""Liebherr""}}")
-
-        Assert.Equal("Liebherr", CStr(api.Executar("SELECT Desc_marc FROM MarcaModelo WHERE Codigo_marc = 'M65120'")))
     End Sub
 End Class
