@@ -6,7 +6,7 @@ Public Class RevisaoGeralTests
         Me.api = api
     End Sub
 
-    ''' <summary>A new general revision takes the code after the highest one and is saved under it.</summary>
+    ''' <summary>A new general revision takes the code after the highest one and is saved under it; one sent with its operation named (Inclusao) is added too.</summary>
     <Fact>
     Public Sub RevisaoNovaRecebeOCodigoSeguinteAoMaior()
         api.Executar("INSERT INTO RevisaoGeral (Codigo_RevGer, Descricao_RevGer, FreqUtilizacao_RevGer, AntUtilizacao_RevGer) VALUES (8000, 'Troca de oleo', 250, 20)")
@@ -17,6 +17,10 @@ Public Class RevisaoGeralTests
 
         Assert.Equal(maior + 1, codigo)
         Assert.Equal("Revisao 8000 km", CStr(api.Executar($"SELECT Descricao_RevGer FROM RevisaoGeral WHERE Codigo_RevGer = {codigo}")))
+
+        api.Postar("RevisaoGeral/GravarRevisaoGeral", "{""tipo_operacao"":""Inclusao"",""dados_revisao"":{""descricao_revger"":""Revisao 65130""," &
+            """frequtilizacao_revger"":6513,""antutilizacao_revger"":50,""dataalt_revger"":""2024-03-01"",""usralt_revger"":""U65130""}}")
+        Assert.Equal(1, CInt(api.Executar("SELECT COUNT(*) FROM RevisaoGeral WHERE Descricao_RevGer = 'Revisao 65130'")))
     End Sub
 
     ''' <summary>A revision with no usage frequency is told so and not saved.</summary>
@@ -74,15 +78,6 @@ Public Class RevisaoGeralTests
         Assert.Equal({22200, 22201}, revisoes(1, "Revisao 2220%"))
         Assert.Equal({"Filtro Motores 22200 Peca", "Oleo Motores 22200 Litro"}, itens(0))
         Assert.Equal({"Filtro Motores 22200 Peca"}, itens(1))
-    End Sub
-
-    ''' <summary>A revision sent with its operation named (Inclusao) is added, as with the code 8.</summary>
-    <Fact>
-    Public Sub RevisaoComOperacaoPeloNomeEIncluida()
-        api.Postar("RevisaoGeral/GravarRevisaoGeral", "{""tipo_operacao"":""Inclusao"",""dados_revisao"":{""descricao_revger"":""Revisao 65130""," &
-            """frequtilizacao_revger"":6513,""antutilizacao_revger"":50,""dataalt_revger"":""2024-03-01"",""usralt_revger"":""U65130""}}")
-
-        Assert.Equal(1, CInt(api.Executar("SELECT COUNT(*) FROM RevisaoGeral WHERE Descricao_RevGer = 'Revisao 65130'")))
     End Sub
 
     ''' <summary>
