@@ -28,7 +28,7 @@ Public Class RevisaoPatrimonioTests
 
     ''' <summary>
     ''' An asset's revision is added (8) and altered (16); its items are replaced when saved; it can't be deleted while it has
-    ''' items, and is once they are saved as none.
+    ''' items, and is once they are saved as none. One sent with its operation named (Inclusao) is added too.
     ''' </summary>
     <Fact>
     Public Sub RevisaoDoAtivoGravadaComItensEExcluida()
@@ -53,6 +53,11 @@ Public Class RevisaoPatrimonioTests
 
         Assert.Equal(0, CInt(api.Executar("SELECT COUNT(*) FROM ItensRevisaoPatrimonio WHERE NumPat_ItensRevPat = 11000")))
         Assert.Equal(0, CInt(api.Executar("SELECT COUNT(*) FROM RevisaoPatrimonio WHERE NumPat_RevPat = 11000")))
+
+        api.Executar("INSERT INTO RevisaoGeral (Codigo_RevGer, Descricao_RevGer) VALUES (65140, 'Revisao 65140')")
+        api.Postar("RevisaoPatrimonio/GravarDadosRevisaoPatrimonio", "{""tipo_operacao"":""Inclusao"",""dados_revisao"":{""numpat_revpat"":65140," &
+            """codrevger_revpat"":65140,""frequtilizacao_revpat"":250,""antutilizacao_revpat"":20,""datainicial_revpat"":""2024-03-01"",""dataalt_revpat"":""2024-03-01""}}")
+        Assert.Equal(1, CInt(api.Executar("SELECT COUNT(*) FROM RevisaoPatrimonio WHERE NumPat_RevPat = 65140 AND CodRevGer_RevPat = 65140")))
     End Sub
 
     ''' <summary>
@@ -86,16 +91,6 @@ Public Class RevisaoPatrimonioTests
         Dim linhas = JArray.Parse(api.Postar("RevisaoPatrimonio/ConsultarItensRevisaoPatrimonio",
             "{""tipo_consulta"":1,""numero_patrimonio"":70000,""codigo_revisao"":70000,""codigo_item"":70002}"))(0).First.First.Skip(1)
         Assert.Equal({"70002"}, linhas.Select(Function(l) CStr(l("CodIns_ItensRevPat"))))
-    End Sub
-
-    ''' <summary>An asset's revision sent with its operation named (Inclusao) is added, as with the code 8.</summary>
-    <Fact>
-    Public Sub RevisaoDoAtivoComOperacaoPeloNomeEIncluida()
-        api.Executar("INSERT INTO RevisaoGeral (Codigo_RevGer, Descricao_RevGer) VALUES (65140, 'Revisao 65140')")
-        api.Postar("RevisaoPatrimonio/GravarDadosRevisaoPatrimonio", "{""tipo_operacao"":""Inclusao"",""dados_revisao"":{""numpat_revpat"":65140," &
-            """codrevger_revpat"":65140,""frequtilizacao_revpat"":250,""antutilizacao_revpat"":20,""datainicial_revpat"":""2024-03-01"",""dataalt_revpat"":""2024-03-01""}}")
-
-        Assert.Equal(1, CInt(api.Executar("SELECT COUNT(*) FROM RevisaoPatrimonio WHERE NumPat_RevPat = 65140 AND CodRevGer_RevPat = 65140")))
     End Sub
 
     ''' <summary>ConsultarItensRevisao asked by item (type 1) gives the asset's revision items narrowed to that item's input.</summary>
