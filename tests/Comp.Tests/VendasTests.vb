@@ -42,25 +42,6 @@ Public Class VendasTests
     End Sub
 
     <Fact>
-    Public Sub EmpreendimentosDoClienteVemDasVendasEDasUnidadesQueEleTemNaoVendidas()
-        ' 043 Atendimento: the works of a client, from its sales and from the units it owns that are in the
-        ' listed sale states (1, sold, is not one of them).
-        _banco.Executar("INSERT INTO Pessoas (Cod_pes, Nome_pes) VALUES (401, 'Bruna')")
-        _banco.Executar("INSERT INTO Empresas (Codigo_emp, Desc_emp) VALUES (9, 'Nove')")
-        For Each obra In {"W1", "W2", "W3"}
-            _banco.Executar($"INSERT INTO Obras (Empresa_obr, Cod_obr, Descr_obr) VALUES (9, '{obra}', 'Obra {obra}')")
-        Next
-        _banco.Executar("INSERT INTO VendaClientes (Empresa_cven, Obra_CVen, Num_CVen, Cliente_CVen, Tipo_Cven) VALUES (9, 'W1', 1, 401, 0)")
-        For Each unidade In {("W2", 30, 2), ("W3", 31, 1)}
-            _banco.Executar($"INSERT INTO UnidadePer (Empresa_unid, Obra_unid, Prod_unid, NumPer_unid, Vendido_unid) VALUES (9, '{unidade.Item1}', {unidade.Item2}, 1, {unidade.Item3})")
-            _banco.Executar($"INSERT INTO UnidadeProprietario (Empresa_unp, Prod_unp, NumPer_unp, CodPes_unp) VALUES (9, {unidade.Item2}, 1, 401)")
-        Next
-
-        Dim empreendimentos = Talledex.UAU.Comp.MetodosGerais.RetornaDataTable(New Talledex.UAU.Comp.GerAtendimento().ConsultarEmpreendimentosCliente(401))
-        Assert.Equal({"9|W1", "9|W2"}, empreendimentos.Rows.Cast(Of DataRow)().Select(Function(r) CStr(r("EmpObra"))).OrderBy(Function(e) e))
-    End Sub
-
-    <Fact>
     Public Sub CreditoDeCorrecaoDaVendaSomaAsParcelasDosTiposDeDescontoDaGestaoFinanceira()
         ' 018 GerGestaoFinImob: the types configured with Desconto 1 (pre and post financing) count; the
         ' month's credit takes only what was received in that month.

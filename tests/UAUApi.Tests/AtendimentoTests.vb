@@ -267,17 +267,17 @@ Public Class AtendimentoTests
             Select(Function(l) CStr(l("Desc_pen"))).Where(Function(d) d.EndsWith(" 14500") OrElse d.EndsWith(" 14501"))))
     End Sub
 
-    ''' <summary>A client's works: ConsultarEmpreendimentosCliente lists the works where they bought and where they own a unit; ConsultarUnidadesDoEmpreendimentoCliente lists their units in one work, the bought one with its sale's number. The owner of a company's unit is not shown the unit of the same product and number of another company (32761), nor its work.</summary>
+    ''' <summary>A client's works: ConsultarEmpreendimentosCliente lists the works where they bought and where they own a unit; ConsultarUnidadesDoEmpreendimentoCliente lists their units in one work, the bought one with its sale's number. The owner of a company's unit is not shown the unit of the same product and number of another company (32761), nor its work; a unit they own that is sold (1, not one of the listed states) brings in no work.</summary>
     <Fact>
     Public Sub EmpreendimentosEUnidadesDoCliente()
         api.Executar("INSERT INTO Pessoas (Cod_pes, Nome_pes) VALUES (14004, 'Comprador 14004')")
         api.Executar("INSERT INTO Empresas (Codigo_emp, Desc_emp) VALUES (14004, 'Incorporadora 14004')")
-        api.Executar("INSERT INTO Obras (Empresa_obr, Cod_obr, Descr_obr) VALUES (14004, 'E14A', 'Residencial A'), (14004, 'E14B', 'Residencial B')")
+        api.Executar("INSERT INTO Obras (Empresa_obr, Cod_obr, Descr_obr) VALUES (14004, 'E14A', 'Residencial A'), (14004, 'E14B', 'Residencial B'), (14004, 'E14C', 'Residencial C')")
         api.Executar("INSERT INTO PrdSrv (NumProd_psc, Descricao_psc) VALUES (14004, 'Apartamento 14004'), (14005, 'Casa 14005')")
-        api.Executar("INSERT INTO UnidadePer (Empresa_unid, Prod_unid, NumPer_unid, Obra_unid, Vendido_unid, Identificador_unid) VALUES (14004, 14004, 1, 'E14A', 1, 'AP-101'), (14004, 14005, 1, 'E14B', 0, 'CS-01')")
+        api.Executar("INSERT INTO UnidadePer (Empresa_unid, Prod_unid, NumPer_unid, Obra_unid, Vendido_unid, Identificador_unid) VALUES (14004, 14004, 1, 'E14A', 1, 'AP-101'), (14004, 14005, 1, 'E14B', 0, 'CS-01'), (14004, 14005, 2, 'E14C', 1, 'CS-02')")
         api.Executar("INSERT INTO ItensVenda (Empresa_itv, Obra_Itv, NumVend_Itv, Produto_Itv, CodPerson_Itv) VALUES (14004, 'E14A', 14004, 14004, 1)")
         api.Executar("INSERT INTO VendaClientes (Empresa_cven, Obra_CVen, Num_CVen, Cliente_CVen, Tipo_cven) VALUES (14004, 'E14A', 14004, 14004, 0)")
-        api.Executar("INSERT INTO UnidadeProprietario (Empresa_unp, Prod_unp, NumPer_unp, CodPes_unp) VALUES (14004, 14005, 1, 14004)")
+        api.Executar("INSERT INTO UnidadeProprietario (Empresa_unp, Prod_unp, NumPer_unp, CodPes_unp) VALUES (14004, 14005, 1, 14004), (14004, 14005, 2, 14004)")
         api.Executar("INSERT INTO Empresas (Codigo_emp, Desc_emp) SELECT 32761, 'Empresa 32761' WHERE NOT EXISTS (SELECT 1 FROM Empresas WHERE Codigo_emp = 32761)")
         api.Executar("INSERT INTO Obras (Empresa_obr, Cod_obr, Descr_obr) VALUES (32761, 'H62B', 'Obra H62B')")
         api.Executar("INSERT INTO UnidadePer (Empresa_unid, Prod_unid, NumPer_unid, Obra_unid, Vendido_unid, Identificador_unid) VALUES (32761, 14005, 1, 'H62B', 0, 'SL-B')")
