@@ -8,7 +8,7 @@ Public Class HistoricoInsumoTests
         Me.api = api
     End Sub
 
-    ''' <summary>A supply's price history, asked by supplier and work, holds only that supplier's purchases in that work.</summary>
+    ''' <summary>A supply's price history, asked by supplier and work, holds only that supplier's purchases in that work, each with its price and date.</summary>
     <Fact>
     Public Sub HistoricoTrazOPrecoDoFornecedorNaObra()
         Dim data = Date.Today.AddDays(-5).ToString("yyyy-MM-dd")
@@ -20,6 +20,7 @@ Public Class HistoricoInsumoTests
         Dim linhas = CType(JArray.Parse(api.Postar("HistoricoInsumo/ConsultaHistoricoInsumo", "{""codigo_empresa"":8070,""codigo_obra"":""H8070"",""codigo_fornecedor"":8070," &
             """codigo_insumo"":""I8070"",""periodo_relatorio"":1,""sepor_fornecedor"":true,""sepor_obra"":true}"))(0), JObject).Properties().First().Value.Skip(1)
         Assert.Equal({30D}, linhas.Select(Function(l) CDec(l("Preco"))))
+        Assert.Equal({Date.Today.AddDays(-5)}, linhas.Select(Function(l) CDate(l("Data")).Date))
     End Sub
 
     ''' <summary>
