@@ -382,32 +382,21 @@ Public Class UsuariosTests
         Assert.Equal("PRG31910", CStr(api.Executar("SELECT Prog_up FROM UsrProg WHERE User_up = 'U31910'")))
     End Sub
 
-    ''' <summary>Rights copied from another user are logged as given by the one who changes the user, not by the user itself.</summary>
+    ''' <summary>
+    ''' Rights copied from another user are logged as given by the one who changes the user, not by the user itself, and only
+    ''' for the programs copied: a right in an inactive program, which is not copied, is not logged as given.
+    ''' </summary>
     <Fact>
     Public Sub CopiaDePermissoesRegistraQuemAlterou()
         api.Executar("INSERT INTO Usuarios (Login_usr, Nome_usr, Status_usr) VALUES ('U50020', 'Destino', 0), ('U50021', 'Origem', 0)")
-        api.Executar("INSERT INTO Programas (Cod_prg, Tit_prg, AtInat_prg) VALUES ('P50020', 'Programa 50020', 0)")
-        api.Executar("INSERT INTO UsrProg (User_up, Prog_up, Atrib_up) VALUES ('U50021', 'P50020', 2)")
+        api.Executar("INSERT INTO Programas (Cod_prg, Tit_prg, AtInat_prg) VALUES ('P50020', 'Programa 50020', 0), ('P50047', 'Inativo 50047', 1)")
+        api.Executar("INSERT INTO UsrProg (User_up, Prog_up, Atrib_up) VALUES ('U50021', 'P50020', 2), ('U50021', 'P50047', 2)")
         Dim corpo = JsonConvert.SerializeObject(New With {.usr = New With {.LoginUsrOrigem = "U50021", .CopiaPermissaoUsuario = True,
             .UsrInfo = New With {.Login_usr = "U50020", .Nome_usr = "Destino", .Status_usr = 0, .Anexos_usr = 0, .CodPes_usr = 0, .RepresentaGrupo_usr = 0,
                 .UsrAlt_Usr = "ADM50020", .DataCad_usr = "2024-01-01", .DataAlt_usr = "2024-01-01", .DataloginUau_usr = "2024-01-01"}}})
 
         Assert.True(JObject.Parse(api.Postar("Usuarios/CopiarPerfilDeOutroUsuario", corpo)).Value(Of Boolean)("Sucesso"))
-        Assert.Equal("ADM50020", api.Executar("SELECT UsrCad_LogPerm FROM LogPermissao WHERE UsrPerm_LogPerm = 'U50020' AND Prog_LogPerm = 'P50020'"))
-    End Sub
-
-    ''' <summary>Rights copied from another user are logged only for the programs copied: a right in an inactive program, which is not copied, is not logged as given.</summary>
-    <Fact>
-    Public Sub CopiaDePermissoesNaoRegistraProgramaInativoNaoCopiado()
-        api.Executar("INSERT INTO Usuarios (Login_usr, Nome_usr, Status_usr) VALUES ('U50046', 'Destino', 0), ('U50047', 'Origem', 0)")
-        api.Executar("INSERT INTO Programas (Cod_prg, Tit_prg, AtInat_prg) VALUES ('P50046', 'Ativo 50046', 0), ('P50047', 'Inativo 50047', 1)")
-        api.Executar("INSERT INTO UsrProg (User_up, Prog_up, Atrib_up) VALUES ('U50047', 'P50046', 2), ('U50047', 'P50047', 2)")
-        Dim corpo = JsonConvert.SerializeObject(New With {.usr = New With {.LoginUsrOrigem = "U50047", .CopiaPermissaoUsuario = True,
-            .UsrInfo = New With {.Login_usr = "U50046", .Nome_usr = "Destino", .Status_usr = 0, .Anexos_usr = 0, .CodPes_usr = 0, .RepresentaGrupo_usr = 0,
-                .UsrAlt_Usr = "ADM50046", .DataCad_usr = "2024-01-01", .DataAlt_usr = "2024-01-01", .DataloginUau_usr = "2024-01-01"}}})
-
-        Assert.True(JObject.Parse(api.Postar("Usuarios/CopiarPerfilDeOutroUsuario", corpo)).Value(Of Boolean)("Sucesso"))
-        Assert.Equal("1 P50046", api.Executar("SELECT CAST(COUNT(*) AS varchar) + ' ' + MAX(Prog_LogPerm) FROM LogPermissao WHERE UsrPerm_LogPerm = 'U50046'"))
+        Assert.Equal("1 P50020 ADM50020", api.Executar("SELECT CAST(COUNT(*) AS varchar) + ' ' + MAX(Prog_LogPerm) + ' ' + MAX(UsrCad_LogPerm) FROM LogPermissao WHERE UsrPerm_LogPerm = 'U50020'"))
     End Sub
 
     ''' <summary>A user with an open pendency is not made its group's representative: the refusal tells why, and the user stays as it was.</summary>
