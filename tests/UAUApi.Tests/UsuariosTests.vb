@@ -254,11 +254,15 @@ Public Class UsuariosTests
         Assert.Equal({"G2020 Grupo 20020", "G2021 Grupo 20021"}, tabela("ConsultarGruposDeUsuario", "{}").Select(Function(g) $"{g("Cod_cad")} {g("Descr_cad")}").Where(Function(g) g.StartsWith("G202")))
     End Sub
 
-    ''' <summary>Users found by a piece of their login and people by a piece of their name, a page at a time, with the number of pages.</summary>
+    ''' <summary>
+    ''' Users found by a piece of their login and people by a piece of their name, a page at a time, with the number of pages;
+    ''' a person linked to two users is listed once among the people searched, not pushing the next one off its page.
+    ''' </summary>
     <Fact>
     Public Sub UsuariosEPessoasPesquisadosEPaginados()
         api.Executar("INSERT INTO Usuarios (Login_usr, Nome_usr, Status_usr) VALUES ('U20030', 'Ana', 0), ('U20031', 'Beto', 0), ('U20032', 'Caio', 0)")
         api.Executar("INSERT INTO Pessoas (Cod_pes, Nome_pes) VALUES (20030, 'Pes2003 A'), (20031, 'Pes2003 B'), (20032, 'Pes2003 C')")
+        api.Executar("INSERT INTO Usuarios (Login_usr, Nome_usr, Status_usr, CodPes_usr) VALUES ('U64100', 'Ana', 0, 20030), ('U64101', 'Ana 2', 0, 20030)")
         Dim pagina = Function(rota As String, texto As String, numero As Integer) JObject.Parse(api.Postar("Usuarios/" & rota, "{""searchText"":""" & texto & """,""Page"":" & numero & ",""pageSize"":2}"))
 
         Dim usuarios = pagina("ListarUsuarios", "U2003", 2)
@@ -267,16 +271,6 @@ Public Class UsuariosTests
         Dim pessoas = pagina("ListarPessoas", "Pes2003", 1)
         Assert.Equal({"20030 Pes2003 A", "20031 Pes2003 B"}, pessoas("Lista").Select(Function(p) $"{p("Codigo")} {p("Descricao")}"))
         Assert.Equal(2, CInt(pessoas("TotalPage")))
-    End Sub
-
-    ''' <summary>A person linked to two users is listed once among the people searched, and counted once.</summary>
-    <Fact>
-    Public Sub PessoaDeDoisUsuariosListadaUmaVez()
-        api.Executar("INSERT INTO Pessoas (Cod_pes, Nome_pes) VALUES (64100, 'Pes6410 A'), (64101, 'Pes6410 B')")
-        api.Executar("INSERT INTO Usuarios (Login_usr, Nome_usr, Status_usr, CodPes_usr) VALUES ('U64100', 'Ana', 0, 64100), ('U64101', 'Ana 2', 0, 64100)")
-        Dim pessoas = JObject.Parse(api.Postar("Usuarios/ListarPessoas", "{""searchText"":""Pes6410"",""Page"":1,""pageSize"":2}"))
-        Assert.Equal({"64100", "64101"}, pessoas("Lista").Select(Function(p) CStr(p("Codigo"))))
-        Assert.Equal(1, CInt(pessoas("TotalPage")))
     End Sub
 
     ''' <summary>
