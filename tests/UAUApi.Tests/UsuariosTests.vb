@@ -275,14 +275,17 @@ Public Class UsuariosTests
 
     ''' <summary>
     ''' A user's companies and works a page at a time, of a state or of all: a stopped work (1) is left out, one of status 3 is
-    ''' listed; page 0 gives every page's works of the state asked.
+    ''' listed, and with no state asked a work whose state is not filled in is listed too; page 0 gives every page's works of
+    ''' the state asked.
     ''' </summary>
     <Fact>
     Public Sub EmpresasEObrasDoUsuarioPaginadas()
         api.Executar("INSERT INTO Empresas (Codigo_emp, Desc_emp) VALUES (20040, 'Emp 20040')")
+        api.Executar("INSERT INTO Empresas (Codigo_emp, Desc_emp) SELECT 32753, 'Empresa 32753' WHERE NOT EXISTS (SELECT 1 FROM Empresas WHERE Codigo_emp = 32753)")
         api.Executar("INSERT INTO Obras (Empresa_obr, Cod_obr, Descr_obr, Status_obr, Uf_obr) VALUES (20040, 'W2040', 'Torre', 0, 'GO'), (20040, 'W2041', 'Casa', 3, 'GO'), " &
             "(20040, 'W2042', 'Parada', 1, 'GO'), (20040, 'W2043', 'Galpao', 0, 'SP')")
-        api.Executar("INSERT INTO ObrUsr (Usr_uo, Emp_uo, Obr_uo) VALUES ('U20040', 20040, 'W2040'), ('U20040', 20040, 'W2041'), ('U20040', 20040, 'W2042'), ('U20040', 20040, 'W2043')")
+        api.Executar("INSERT INTO Obras (Empresa_obr, Cod_obr, Descr_obr, Status_obr) VALUES (32753, 'W5451', 'Sem UF', 0)")
+        api.Executar("INSERT INTO ObrUsr (Usr_uo, Emp_uo, Obr_uo) VALUES ('U20040', 20040, 'W2040'), ('U20040', 20040, 'W2041'), ('U20040', 20040, 'W2042'), ('U20040', 20040, 'W2043'), ('U20040', 32753, 'W5451')")
         Dim pagina = Function(uf As String, numero As Integer) JObject.Parse(api.Postar("Usuarios/ListarEmpresasObrasPorUsuario",
             "{""Usuario"":""U20040"",""Empresa"":"""",""Obra"":"""",""Uf"":""" & uf & """,""Page"":" & numero & ",""PageSize"":2}"))
 
@@ -290,21 +293,10 @@ Public Class UsuariosTests
         Assert.Equal({"20040 Emp 20040 W2040 Torre GO", "20040 Emp 20040 W2041 Casa GO"}, goias("Lista").Select(Function(o) $"{o("codigoEmpresa")} {o("descricaoEmpresa")} {o("codigoObra")} {o("descricaoObra")} {o("UF")}"))
         Assert.Equal(1, CInt(goias("TotalPage")))
         Dim segunda = pagina("", 2)
-        Assert.Equal({"W2043"}, segunda("Lista").Select(Function(o) CStr(o("codigoObra"))))
+        Assert.Equal({"W2043", "W5451"}, segunda("Lista").Select(Function(o) CStr(o("codigoObra"))))
         Assert.Equal(2, CInt(segunda("TotalPage")))
         ' Page 0 lists them all at once, under the same filters.
         Assert.Equal({"W2043"}, JArray.Parse(api.Postar("Usuarios/ListarEmpresasObrasPorUsuario", "{""Usuario"":""U20040"",""Uf"":""SP"",""Page"":0}")).Select(Function(o) CStr(o("Cod_obr"))))
-    End Sub
-
-    ''' <summary>With no state asked, a user's work whose state is not filled in is listed on its page, as on page 0.</summary>
-    <Fact>
-    Public Sub ObraSemUfDoUsuarioListadaSemFiltroDeUf()
-        api.Executar("INSERT INTO Empresas (Codigo_emp, Desc_emp) SELECT 32753, 'Empresa 32753' WHERE NOT EXISTS (SELECT 1 FROM Empresas WHERE Codigo_emp = 32753)")
-        api.Executar("INSERT INTO Obras (Empresa_obr, Cod_obr, Descr_obr, Status_obr) VALUES (32753, 'W5451', 'Sem UF', 0)")
-        api.Executar("INSERT INTO ObrUsr (Usr_uo, Emp_uo, Obr_uo) VALUES ('U54510', 32753, 'W5451')")
-
-        Dim pagina = JObject.Parse(api.Postar("Usuarios/ListarEmpresasObrasPorUsuario", "{""Usuario"":""U54510"",""Page"":1,""PageSize"":10}"))
-        Assert.Equal({"W5451"}, pagina("Lista").Select(Function(o) CStr(o("codigoObra"))))
     End Sub
 
     ''' <summary>A user's departments and posts: one without a post comes with none (null), one whose department has no row is left out.</summary>
