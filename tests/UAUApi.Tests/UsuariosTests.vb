@@ -33,7 +33,10 @@ Public Class UsuariosTests
         Assert.Equal(1, CInt(api.Executar("SELECT COUNT(*) FROM Usuarios WHERE Login_usr = 'U10010' AND DataloginUau_usr IS NOT NULL")))
     End Sub
 
-    ''' <summary>A new user is put in (a second one with the same login is refused), then its name is changed.</summary>
+    ''' <summary>
+    ''' A new user is put in (a second one with the same login is refused), then its name is changed; changed without a person
+    ''' linked (no CodPes_usr sent), it is saved with no person, not answered with a server error.
+    ''' </summary>
     <Fact>
     Public Sub UsuarioEIncluidoEDepoisAlterado()
         Dim usuario = Function(acao As Integer, nome As String) JsonConvert.SerializeObject(New With {.tipo_acao = acao,
@@ -44,8 +47,10 @@ Public Class UsuariosTests
         Assert.Equal("Bia 10011", api.Executar("SELECT Nome_usr FROM Usuarios WHERE Login_usr = 'U10011' AND Email_usr = 'u10011@exemplo.com.br'"))
         Assert.False(JObject.Parse(api.Postar("Usuarios/GravarUsuario", usuario(0, "Outra"))).Value(Of Boolean)("Sucesso"))
 
-        Assert.True(JObject.Parse(api.Postar("Usuarios/GravarUsuario", usuario(1, "Beatriz 10011"))).Value(Of Boolean)("Sucesso"))
-        Assert.Equal("Beatriz 10011", api.Executar("SELECT Nome_usr FROM Usuarios WHERE Login_usr = 'U10011'"))
+        Dim alteracao = JObject.Parse(usuario(1, "Beatriz 10011"))
+        CType(alteracao("usr")("UsrInfo"), JObject).Remove("CodPes_usr")
+        Assert.True(JObject.Parse(api.Postar("Usuarios/GravarUsuario", alteracao.ToString())).Value(Of Boolean)("Sucesso"))
+        Assert.Equal("Beatriz 10011", api.Executar("SELECT Nome_usr FROM Usuarios WHERE Login_usr = 'U10011' AND CodPes_usr IS NULL"))
     End Sub
 
     ''' <summary>A user edited from the mobile API gets its new name and e-mail and is answered as it now is.</summary>
@@ -452,17 +457,6 @@ Public Class UsuariosTests
     <Fact>
     Public Sub LoginSemUsuarioNaoUsaOModuloSeguranca()
         Assert.Equal("false", api.Postar("Usuarios/VerificaPermissaoModuloSeguranca", "{""login"":""U50060""}"))
-    End Sub
-
-    ''' <summary>A user changed without a person linked (no CodPes_usr sent) is saved with no person, not answered with a server error.</summary>
-    <Fact>
-    Public Sub UsuarioAlteradoSemPessoaVinculada()
-        api.Executar("INSERT INTO Usuarios (Login_usr, Nome_usr, Email_usr, Status_usr, RepresentaGrupo_usr) VALUES ('U50070', 'Ana', 'a@x.com.br', 0, 0)")
-        Dim corpo = "{""tipo_acao"":1,""usr"":{""EmailOriginal"":""a@x.com.br"",""UsrInfo"":{""Login_usr"":""U50070"",""Nome_usr"":""Ana Lima"",""Email_usr"":""a@x.com.br"",""Status_usr"":0," &
-            """RepresentaGrupo_usr"":0,""DataAlt_usr"":""2024-01-01""}}}"
-
-        Assert.True(JObject.Parse(api.Postar("Usuarios/GravarUsuario", corpo)).Value(Of Boolean)("Sucesso"))
-        Assert.Equal("Ana Lima", api.Executar("SELECT Nome_usr FROM Usuarios WHERE Login_usr = 'U50070' AND CodPes_usr IS NULL"))
     End Sub
 
     ''' <summary>A user read by its login (as for the root's e-mail) is answered alone, with its e-mail.</summary>
