@@ -98,7 +98,9 @@ Public Class PessoasTests
 
     ''' <summary>
     ''' A person's bank accounts: a new one is saved, then made the default in place of the former default (as the accounts
-    ''' read back show), which can then be deleted.
+    ''' read back show), which can then be deleted by a user with the delete right in GEBCOPES, the program the route's
+    ''' siblings on the same accounts check, and none in GECCOR; the delete takes out the bank data of the payment installments
+    ''' paid to that account alone: an installment paid to the same account number at another branch keeps its bank data.
     ''' </summary>
     <Fact>
     Public Sub ContaBancariaEGravadaFeitaPadraoConsultadaEAAntigaExcluida()
@@ -106,18 +108,22 @@ Public Class PessoasTests
         api.Executar("INSERT INTO Pessoas (Cod_pes, Nome_pes, Tipo_pes) VALUES (10040, 'Joel Prates', 0)")
         ' A bank's number has at most four digits, so it can't be in this class's range of keys.
         api.Executar("INSERT INTO Bancos (Numero_banco, Nome_banco) SELECT 9910, 'Banco 9910' WHERE NOT EXISTS (SELECT 1 FROM Bancos WHERE Numero_banco = 9910)")
-        api.Executar("INSERT INTO PesBanco (Pes_pcb, Banco_pcb, Agencia_pcb, Conta_pcb, Padrao_pcb, NomeAg_pcb, TipoConta_pcb, DebitoAutomatico_pcb) VALUES (10040, 9910, '0001', '5000-1', 1, 'Centro', 0, 0)")
+        api.Executar("INSERT INTO PesBanco (Pes_pcb, Banco_pcb, Agencia_pcb, Conta_pcb, Padrao_pcb, NomeAg_pcb, TipoConta_pcb, DebitoAutomatico_pcb) VALUES " &
+                     "(10040, 9910, '0001', '5000-1', 1, 'Centro', 0, 0), (10040, 9910, '0002', '5000-1', 0, 'Norte', 0, 0)")
+        api.Executar("INSERT INTO DadosBancarioParcProc (Empresa_dbp, Obra_dbp, NumProc_dbp, NumParcProc_dbp, CodPessoa_dbp, Banco_dbp, Agencia_dbp, Conta_dbp) VALUES " &
+                     "(15511, 'H5511', 15511, 1, 10040, 9910, '0001', '5000-1'), (15511, 'H5511', 15511, 2, 10040, 9910, '0002', '5000-1')")
 
         api.Postar("Pessoas/GravarContaBancaria", "{""codigoPessoa"":10040,""banco"":9910,""agencia"":""0002"",""conta"":""6000-2"",""nomeAgencia"":""Norte"",""tipo"":0,""padrao"":false}")
         Assert.Equal("Norte", api.Executar("SELECT NomeAg_pcb FROM PesBanco WHERE Pes_pcb = 10040 AND Banco_pcb = 9910 AND Agencia_pcb = '0002' AND Conta_pcb = '6000-2' AND Padrao_pcb = 0"))
 
         api.Postar("Pessoas/AlterarContaPadrao", "{""CodigoPessoa"":10040,""CodigoBanco"":9910,""Agencia"":""0002"",""Conta"":""6000-2""}")
         Assert.Equal("6000-2", api.Executar("SELECT Conta_pcb FROM PesBanco WHERE Pes_pcb = 10040 AND Padrao_pcb = 1"))
-        Assert.Equal({"5000-1 False", "6000-2 True"}, JArray.Parse(api.Postar("Pessoas/ConsultarContasBancarias", "{""codigo"":""10040""}")).
-            Select(Function(c) $"{c("conta")} {c("padrao")}").OrderBy(Function(c) c))
+        Assert.Equal({"0001 5000-1 False", "0002 5000-1 False", "0002 6000-2 True"}, JArray.Parse(api.Postar("Pessoas/ConsultarContasBancarias", "{""codigo"":""10040""}")).
+            Select(Function(c) $"{c("agencia")} {c("conta")} {c("padrao")}").OrderBy(Function(c) c))
 
         Assert.Contains("Deletado com sucesso!", api.Postar("Pessoas/ExcluirBancoEContaPorChave", "{""codigoPessoa"":10040,""banco"":9910,""agencia"":""0001"",""conta"":""5000-1""}"))
-        Assert.Equal(0, CInt(api.Executar("SELECT COUNT(*) FROM PesBanco WHERE Pes_pcb = 10040 AND Conta_pcb = '5000-1'")))
+        Assert.Equal(0, CInt(api.Executar("SELECT COUNT(*) FROM PesBanco WHERE Pes_pcb = 10040 AND Agencia_pcb = '0001'")))
+        Assert.Equal("2 0002", api.Executar("SELECT CAST(NumParcProc_dbp AS VARCHAR) + ' ' + Agencia_dbp FROM DadosBancarioParcProc WHERE CodPessoa_dbp = 10040"))
     End Sub
 
     ''' <summary>A customer's pending web sign-up is kept with its password ciphered and deleted by person and login.</summary>
@@ -645,26 +651,6 @@ Public Class PessoasTests
 
         Assert.True(JObject.Parse(texto).Value(Of Boolean)("Sucesso"), texto)
         Assert.Equal(1, CInt(api.Executar("SELECT CAST(UniaoEstavel_pf AS INT) FROM PesFis INNER JOIN Pessoas ON Cod_pes = Cod_pf WHERE Nome_pes = 'Ana 55200'")))
-    End Sub
-
-    ''' <summary>
-    ''' A person's bank account is deleted by a user with the delete right in GEBCOPES, the program the route's siblings on
-    ''' the same accounts check, and none in GECCOR; the delete takes out the bank data of the payment installments paid to
-    ''' that account alone: an installment paid to the same account number at another branch of the bank keeps its bank data.
-    ''' </summary>
-    <Fact>
-    Public Sub ContaBancariaExcluidaComDireitoDeExclusaoEmGEBCOPES()
-        api.Permitir("GEBCOPES")
-        api.Executar("INSERT INTO Pessoas (Cod_pes, Nome_pes, Tipo_pes) VALUES (72000, 'Rui Paz', 0)")
-        api.Executar("INSERT INTO Bancos (Numero_banco, Nome_banco) SELECT 9972, 'Banco 9972' WHERE NOT EXISTS (SELECT 1 FROM Bancos WHERE Numero_banco = 9972)")
-        api.Executar("INSERT INTO PesBanco (Pes_pcb, Banco_pcb, Agencia_pcb, Conta_pcb, Padrao_pcb, NomeAg_pcb, TipoConta_pcb, DebitoAutomatico_pcb) VALUES " &
-                     "(72000, 9972, '0001', '7200-0', 0, 'Centro', 0, 0), (72000, 9972, '0002', '7200-0', 1, 'Norte', 0, 0)")
-        api.Executar("INSERT INTO DadosBancarioParcProc (Empresa_dbp, Obra_dbp, NumProc_dbp, NumParcProc_dbp, CodPessoa_dbp, Banco_dbp, Agencia_dbp, Conta_dbp) VALUES " &
-                     "(15511, 'H5511', 15511, 1, 72000, 9972, '0001', '7200-0'), (15511, 'H5511', 15511, 2, 72000, 9972, '0002', '7200-0')")
-
-        Assert.Contains("Deletado com sucesso!", api.Postar("Pessoas/ExcluirBancoEContaPorChave", "{""codigoPessoa"":72000,""banco"":9972,""agencia"":""0001"",""conta"":""7200-0""}"))
-        Assert.Equal(0, CInt(api.Executar("SELECT COUNT(*) FROM PesBanco WHERE Pes_pcb = 72000 AND Agencia_pcb = '0001'")))
-        Assert.Equal("2 0002", api.Executar("SELECT CAST(NumParcProc_dbp AS VARCHAR) + ' ' + Agencia_dbp FROM DadosBancarioParcProc WHERE CodPessoa_dbp = 72000"))
     End Sub
 
     ''' <summary>The rows of the first table of the DataSet a route answers, its leading row of column types left out.</summary>
