@@ -30,7 +30,8 @@ Public Class PessoasTests
     End Sub
 
     ''' <summary>
-    ''' A new natural person is saved under the next code, which the answer hands back, with its individual data.
+    ''' A new natural person is saved under the next code, which the answer hands back, with its individual data; married
+    ''' under the fourth regime (3, participação final nos aquestos), it is saved with it.
     ''' </summary>
     <Fact>
     Public Sub PessoaFisicaGravadaRecebeCodigoNovoComSeusDados()
@@ -39,13 +40,13 @@ Public Class PessoasTests
         api.Executar("INSERT INTO Pessoas (Cod_pes, Nome_pes) VALUES (604, 'Davi Mota')")
         Dim corpo = "{""info_pes"":{""cod_pes"":0,""nome_pes"":""Elisa Rocha"",""tipo_pes"":0,""cpf_pes"":""86288366757"",""status_pes"":1," &
             """dtnasc_pes"":""1992-03-04"",""dtcad_pes"":""2024-01-10"",""usrcad_pes"":""CADPES"",""atinat_pes"":0," &
-            """cadastradoprefeituragyn_pes"":false,""habilitadoriscosacado_pes"":false},""info_pesfis"":{""cod_pf"":0,""sexo_pf"":1,""estciv_pf"":0}}"
+            """cadastradoprefeituragyn_pes"":false,""habilitadoriscosacado_pes"":false},""info_pesfis"":{""cod_pf"":0,""sexo_pf"":1,""estciv_pf"":1,""regcasamento_pf"":3}}"
         Dim texto = api.Postar("Pessoas/GravarPessoa", corpo)
 
         Dim codigo = JObject.Parse(texto).Value(Of Integer)("CodigoPessoa")
         Assert.True(JObject.Parse(texto).Value(Of Boolean)("Sucesso"), texto)
         Assert.Equal("Elisa Rocha", api.Executar($"SELECT Nome_pes FROM Pessoas WHERE Cod_pes = {codigo} AND Cpf_pes = '86288366757'"))
-        Assert.Equal(1, CInt(api.Executar($"SELECT Sexo_pf FROM PesFis WHERE Cod_pf = {codigo}")))
+        Assert.Equal("1 3", api.Executar($"SELECT CAST(Sexo_pf AS VARCHAR) + ' ' + CAST(RegCasamento_pf AS VARCHAR) FROM PesFis WHERE Cod_pf = {codigo}"))
         ' The LGPD audit logs the inclusion (1) in the people context (200) under the person's code, none under a prospect's.
         Assert.Equal("1 200 -", api.Executar($"SELECT CAST(Acao_PLog AS VARCHAR) + ' ' + CAST(CodClgpd_Plog AS VARCHAR) + ' ' + ISNULL(CAST(CodProspect_PLog AS VARCHAR), '-') FROM PesLogAudit WHERE CodPes_PLog = {codigo}"))
     End Sub
@@ -629,17 +630,6 @@ Public Class PessoasTests
     <Fact>
     Public Sub TelefoneDaListaDaPropriaPessoaNaoSoOUltimo()
         Assert.Equal("2", api.Postar("Pessoas/ValidarTelefonePessoa", "{""codigo_pessoa"":55130,""d_d_d"":""62"",""numero_tel"":""35513000"",""dspes_tel_json"":""[{\""PesTel\"":[{\""Ddd_tel\"":\""System.String\"",\""Fone_tel\"":\""System.String\"",\""Ram_tel\"":\""System.String\"",\""Tipo_tel\"":\""System.Byte\"",\""Principal_tel\"":\""System.Byte\""},{\""Ddd_tel\"":\""62\"",\""Fone_tel\"":\""35513000\"",\""Ram_tel\"":null,\""Tipo_tel\"":0,\""Principal_tel\"":1},{\""Ddd_tel\"":\""62\"",\""Fone_tel\"":\""35513001\"",\""Ram_tel\"":null,\""Tipo_tel\"":0,\""Principal_tel\"":0}]}]""}"))
-    End Sub
-
-    ''' <summary>A natural person married under the fourth regime (3, participação final nos aquestos) is saved with it.</summary>
-    <Fact>
-    Public Sub PessoaComRegimeDeCasamento3EGravada()
-        api.Executar("INSERT INTO Usuarios (Login_usr, Nome_usr) VALUES ('U55180', 'Cadastro 55180')")
-        api.Executar("INSERT INTO Pessoas (Cod_pes, Nome_pes) VALUES (55180, 'Base 55180')")
-        Dim texto = GravarPessoaFisica("Olga 55180", "55180551889", "U55180", """estciv_pf"":1,""regcasamento_pf"":3")
-
-        Assert.True(JObject.Parse(texto).Value(Of Boolean)("Sucesso"), texto)
-        Assert.Equal(3, CInt(api.Executar("SELECT RegCasamento_pf FROM PesFis INNER JOIN Pessoas ON Cod_pes = Cod_pf WHERE Nome_pes = 'Olga 55180'")))
     End Sub
 
     ''' <summary>A natural person sent in a stable union (uniaoestavel_pf true) is saved with the flag set.</summary>
