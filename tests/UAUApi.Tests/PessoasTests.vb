@@ -31,7 +31,8 @@ Public Class PessoasTests
 
     ''' <summary>
     ''' A new natural person is saved under the next code, which the answer hands back, with its individual data; married
-    ''' under the fourth regime (3, participação final nos aquestos), it is saved with it.
+    ''' under the fourth regime (3, participação final nos aquestos) and sent in a stable union (uniaoestavel_pf true), it is
+    ''' saved with the regime and the flag set.
     ''' </summary>
     <Fact>
     Public Sub PessoaFisicaGravadaRecebeCodigoNovoComSeusDados()
@@ -40,13 +41,13 @@ Public Class PessoasTests
         api.Executar("INSERT INTO Pessoas (Cod_pes, Nome_pes) VALUES (604, 'Davi Mota')")
         Dim corpo = "{""info_pes"":{""cod_pes"":0,""nome_pes"":""Elisa Rocha"",""tipo_pes"":0,""cpf_pes"":""86288366757"",""status_pes"":1," &
             """dtnasc_pes"":""1992-03-04"",""dtcad_pes"":""2024-01-10"",""usrcad_pes"":""CADPES"",""atinat_pes"":0," &
-            """cadastradoprefeituragyn_pes"":false,""habilitadoriscosacado_pes"":false},""info_pesfis"":{""cod_pf"":0,""sexo_pf"":1,""estciv_pf"":1,""regcasamento_pf"":3}}"
+            """cadastradoprefeituragyn_pes"":false,""habilitadoriscosacado_pes"":false},""info_pesfis"":{""cod_pf"":0,""sexo_pf"":1,""estciv_pf"":1,""regcasamento_pf"":3,""uniaoestavel_pf"":true}}"
         Dim texto = api.Postar("Pessoas/GravarPessoa", corpo)
 
         Dim codigo = JObject.Parse(texto).Value(Of Integer)("CodigoPessoa")
         Assert.True(JObject.Parse(texto).Value(Of Boolean)("Sucesso"), texto)
         Assert.Equal("Elisa Rocha", api.Executar($"SELECT Nome_pes FROM Pessoas WHERE Cod_pes = {codigo} AND Cpf_pes = '86288366757'"))
-        Assert.Equal("1 3", api.Executar($"SELECT CAST(Sexo_pf AS VARCHAR) + ' ' + CAST(RegCasamento_pf AS VARCHAR) FROM PesFis WHERE Cod_pf = {codigo}"))
+        Assert.Equal("1 3 1", api.Executar($"SELECT CAST(Sexo_pf AS VARCHAR) + ' ' + CAST(RegCasamento_pf AS VARCHAR) + ' ' + CAST(CAST(UniaoEstavel_pf AS INT) AS VARCHAR) FROM PesFis WHERE Cod_pf = {codigo}"))
         ' The LGPD audit logs the inclusion (1) in the people context (200) under the person's code, none under a prospect's.
         Assert.Equal("1 200 -", api.Executar($"SELECT CAST(Acao_PLog AS VARCHAR) + ' ' + CAST(CodClgpd_Plog AS VARCHAR) + ' ' + ISNULL(CAST(CodProspect_PLog AS VARCHAR), '-') FROM PesLogAudit WHERE CodPes_PLog = {codigo}"))
     End Sub
@@ -630,17 +631,6 @@ Public Class PessoasTests
     <Fact>
     Public Sub TelefoneDaListaDaPropriaPessoaNaoSoOUltimo()
         Assert.Equal("2", api.Postar("Pessoas/ValidarTelefonePessoa", "{""codigo_pessoa"":55130,""d_d_d"":""62"",""numero_tel"":""35513000"",""dspes_tel_json"":""[{\""PesTel\"":[{\""Ddd_tel\"":\""System.String\"",\""Fone_tel\"":\""System.String\"",\""Ram_tel\"":\""System.String\"",\""Tipo_tel\"":\""System.Byte\"",\""Principal_tel\"":\""System.Byte\""},{\""Ddd_tel\"":\""62\"",\""Fone_tel\"":\""35513000\"",\""Ram_tel\"":null,\""Tipo_tel\"":0,\""Principal_tel\"":1},{\""Ddd_tel\"":\""62\"",\""Fone_tel\"":\""35513001\"",\""Ram_tel\"":null,\""Tipo_tel\"":0,\""Principal_tel\"":0}]}]""}"))
-    End Sub
-
-    ''' <summary>A natural person sent in a stable union (uniaoestavel_pf true) is saved with the flag set.</summary>
-    <Fact>
-    Public Sub PessoaEmUniaoEstavelEGravadaComOIndicador()
-        api.Executar("INSERT INTO Usuarios (Login_usr, Nome_usr) VALUES ('U55200', 'Cadastro 55200')")
-        api.Executar("INSERT INTO Pessoas (Cod_pes, Nome_pes) VALUES (55200, 'Base 55200')")
-        Dim texto = GravarPessoaFisica("Ana 55200", "55200552036", "U55200", """estciv_pf"":1,""uniaoestavel_pf"":true")
-
-        Assert.True(JObject.Parse(texto).Value(Of Boolean)("Sucesso"), texto)
-        Assert.Equal(1, CInt(api.Executar("SELECT CAST(UniaoEstavel_pf AS INT) FROM PesFis INNER JOIN Pessoas ON Cod_pes = Cod_pf WHERE Nome_pes = 'Ana 55200'")))
     End Sub
 
     ''' <summary>The rows of the first table of the DataSet a route answers, its leading row of column types left out.</summary>
