@@ -19,12 +19,16 @@ Public Class PessoasTests
             """info_pesfis"":{""cod_pf"":0,""sexo_pf"":1," & pf & "}" & resto & "}")
     End Function
 
-    ''' <summary>The quick search finds the people whose name (or e-mail, document, address) holds the term; the LGPD audit logs each one shown, once, as consulted (0) in the API's people context (500).</summary>
+    ''' <summary>
+    ''' The quick search finds the people whose name (or e-mail, document, address) holds the term, also when its text begins
+    ''' with the "+" that separates its terms ("+quintela"): the empty term adds nothing; the LGPD audit logs each one shown,
+    ''' once, as consulted (0) in the API's people context (500).
+    ''' </summary>
     <Fact>
     Public Sub BuscaRapidaTrazAsPessoasCujoNomeContemOTermo()
         api.Executar("INSERT INTO Pessoas (Cod_pes, Nome_pes, Tipo_pes) VALUES (601, 'Ana Quintela', 0), (602, 'Bruno Lima', 0), (603, 'Carla Quintela', 1)")
 
-        Dim linhas = JArray.Parse(api.Postar("Pessoas/BuscaRapidaPes", "{""valor"": ""quintela""}"))(0)("Table").Skip(1)
+        Dim linhas = JArray.Parse(api.Postar("Pessoas/BuscaRapidaPes", "{""valor"": ""+quintela""}"))(0)("Table").Skip(1)
         Assert.Equal({"601", "603"}, linhas.Select(Function(l) CStr(l("Cod_pes"))))
         Assert.Equal("2 601 603", api.Executar("SELECT CAST(COUNT(*) AS VARCHAR) + ' ' + CAST(MIN(CodPes_PLog) AS VARCHAR) + ' ' + CAST(MAX(CodPes_PLog) AS VARCHAR) FROM PesLogAudit WHERE CodPes_PLog IN (601, 602, 603) AND Acao_PLog = 0 AND CodClgpd_Plog = 500"))
     End Sub
@@ -752,18 +756,6 @@ Public Class PessoasTests
         Finally
             api.Executar("DELETE FROM ConfigGerais WHERE Item_cfg = 'ConfGeral' AND Configuracao_cfg = 'WLimitaEndereco'")
         End Try
-    End Sub
-
-    ''' <summary>
-    ''' A quick search whose text begins with the "+" that separates its terms ("+quintal6701") searches the term it holds, as
-    ''' one ending with the "+" does: the empty term adds nothing, and the person whose name holds the term is found.
-    ''' </summary>
-    <Fact>
-    Public Sub BuscaRapidaComTermoVazioNoInicio()
-        api.Executar("INSERT INTO Pessoas (Cod_pes, Nome_pes, Tipo_pes) VALUES (6701, 'Ana Quintal6701', 0), (6702, 'Bia Outra6702', 0)")
-
-        Dim linhas = JArray.Parse(api.Postar("Pessoas/BuscaRapidaPes", "{""valor"": ""+quintal6701""}"))(0)("Table").Skip(1)
-        Assert.Equal({"6701"}, linhas.Select(Function(l) CStr(l("Cod_pes"))))
     End Sub
 
     ''' <summary>
