@@ -39,17 +39,18 @@ Public Class RecebiveisTests
     ''' number, also one past the Integer range, as SeuNum_Bol is a BIGINT; a settled one, Status_Rea not 0, left out; one with
     ''' a Pix part told as such, and one of two instalments as grouped) and its active Pix charge (one of another status left
     ''' out); a sale where the client is not the titular comes only when asked for, and QtdeParcelas caps each sale's instalments.
+    ''' A cancelled sale (19402) and one with nothing to receive (19403) are not open.
     ''' </summary>
     <Fact>
     Public Sub ParcelasECobrancasDasVendasDoCliente()
         api.Executar("INSERT INTO Pessoas (Cod_pes, Nome_pes, Cpf_pes) VALUES (19400, 'Cliente 19400', '19400194001')")
-        api.Executar("INSERT INTO Vendas (Empresa_ven, Obra_Ven, Num_Ven, Cliente_Ven, Status_Ven) VALUES (19400, 'RC19', 19400, 19400, 0), (19400, 'RC19', 19401, 19400, 0)")
-        api.Executar("INSERT INTO VendaClientes (Empresa_cven, Obra_CVen, Num_CVen, Cliente_CVen, Tipo_cven) VALUES (19400, 'RC19', 19400, 19400, 0), (19400, 'RC19', 19401, 19400, 1)")
+        api.Executar("INSERT INTO Vendas (Empresa_ven, Obra_Ven, Num_Ven, Cliente_Ven, Status_Ven) VALUES (19400, 'RC19', 19400, 19400, 0), (19400, 'RC19', 19401, 19400, 0), (19400, 'RC19', 19402, 19400, 1), (19400, 'RC19', 19403, 19400, 0)")
+        api.Executar("INSERT INTO VendaClientes (Empresa_cven, Obra_CVen, Num_CVen, Cliente_CVen, Tipo_cven) VALUES (19400, 'RC19', 19400, 19400, 0), (19400, 'RC19', 19401, 19400, 1), (19400, 'RC19', 19402, 19400, 0), (19400, 'RC19', 19403, 19400, 0)")
         api.Executar("INSERT INTO PrdSrv (NumProd_psc, Descricao_psc) VALUES (19400, 'Apartamento 19400')")
         api.Executar("INSERT INTO UnidadePer (Empresa_unid, Prod_unid, NumPer_unid, Obra_unid, Identificador_unid) VALUES (19400, 19400, 1, 'RC19', 'AP-19400')")
         api.Executar("INSERT INTO ItensVenda (Empresa_itv, Obra_Itv, NumVend_Itv, Produto_Itv, CodPerson_Itv) VALUES (19400, 'RC19', 19400, 19400, 1)")
         api.Executar("INSERT INTO ContasReceber (Empresa_prc, Obra_Prc, NumVend_prc, NumParc_Prc, Tipo_Prc, NumParcGer_Prc, Valor_Prc, Data_Prc) VALUES " &
-            "(19400, 'RC19', 19400, 2, 'P', 2, 600, '2031-03-10'), (19400, 'RC19', 19400, 1, 'P', 1, 500, '2031-02-10'), (19400, 'RC19', 19401, 1, 'P', 1, 700, '2031-02-15')")
+            "(19400, 'RC19', 19400, 2, 'P', 2, 600, '2031-03-10'), (19400, 'RC19', 19400, 1, 'P', 1, 500, '2031-02-10'), (19400, 'RC19', 19401, 1, 'P', 1, 700, '2031-02-15'), (19400, 'RC19', 19402, 1, 'P', 1, 800, '2031-02-20')")
         api.Executar("INSERT INTO Boleto (SeuNum_Bol, Banco_Bol, DataVenc_bol, ValDoc_Bol) VALUES (19400, 19400, '2031-02-10', 500), (3000052310, 32753, '2031-03-10', 600), " &
             "(31010, 31010, '2031-02-10', 1100), (31011, 31010, '2031-02-10', 500)")
         api.Executar("INSERT INTO BoletoHibrido (Banco_bhc, SeuNum_bhc, PixCopiaCola_bhc) VALUES (31010, 31010, 'pix')")
