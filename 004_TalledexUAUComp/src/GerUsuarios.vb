@@ -1524,7 +1524,7 @@ Public Class GerUsuarios
 
                     ' CodPes 0 means no linked person. NULL keeps the person foreign key
                     ' satisfied.
-                    If usr.UsrInfo.CodPes_usr = 0 Then
+                    If usr.UsrInfo.IsColumnNull(Usuarios.ColumnNames.CodPes_usr) OrElse usr.UsrInfo.CodPes_usr = 0 Then
                         usr.UsrInfo.SetColumnNull(Usuarios.ColumnNames.CodPes_usr)
                     End If
 
