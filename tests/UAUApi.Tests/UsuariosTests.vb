@@ -35,7 +35,7 @@ Public Class UsuariosTests
 
     ''' <summary>
     ''' A new user is put in (a second one with the same login is refused), then its name is changed; put in and changed without a
-    ''' person linked (no CodPes_usr sent), it is saved with no person, not answered with a server error.
+    ''' person linked (no CodPes_usr sent, or 0 on insert), it is saved with no person, not answered with a server error.
     ''' </summary>
     <Fact>
     Public Sub UsuarioEIncluidoEDepoisAlterado()
@@ -49,6 +49,12 @@ Public Class UsuariosTests
 
         Assert.True(JObject.Parse(api.Postar("Usuarios/GravarUsuario", usuario(1, "Beatriz 10011"))).Value(Of Boolean)("Sucesso"))
         Assert.Equal("Beatriz 10011", api.Executar("SELECT Nome_usr FROM Usuarios WHERE Login_usr = 'U10011' AND CodPes_usr IS NULL"))
+
+        Dim pessoaZero = JObject.Parse(usuario(0, "Caio 38010"))
+        pessoaZero("usr")("UsrInfo")("Login_usr") = "U38010"
+        pessoaZero("usr")("UsrInfo")("CodPes_usr") = 0
+        Assert.True(JObject.Parse(api.Postar("Usuarios/GravarUsuario", pessoaZero.ToString())).Value(Of Boolean)("Sucesso"))
+        Assert.Equal("Caio 38010", api.Executar("SELECT Nome_usr FROM Usuarios WHERE Login_usr = 'U38010' AND CodPes_usr IS NULL"))
     End Sub
 
     ''' <summary>A user edited from the mobile API gets its new name and e-mail and is answered as it now is.</summary>
