@@ -1609,9 +1609,9 @@ Public Class GerUsuarios
 
             listAtributos.Add(Repositorio.Usuarios.Parameters.RepresentaGrupo_usr, usr.UsrInfo.RepresentaGrupo_usr)
 
-            ' An unset Date holds Date.MinValue, and the time-only literal #12:00:00 AM# is that
-            ' same value, so both tests catch it and store NULL.
-            If (((usr.UsrInfo.DataAlt_usr = Nothing) Or (usr.UsrInfo.DataAlt_usr = #12:00:00 AM#))) Then
+            ' A date not sent, Date.MinValue, or the time-only literal #12:00:00 AM# (that same
+            ' value) is stored as NULL.
+            If usr.UsrInfo.IsColumnNull(Usuarios.ColumnNames.DataAlt_usr) OrElse (((usr.UsrInfo.DataAlt_usr = Nothing) Or (usr.UsrInfo.DataAlt_usr = #12:00:00 AM#))) Then
                 listAtributos.Add(Repositorio.Usuarios.Parameters.DataAlt_usr, Global.System.DBNull.Value)
             Else
                 listAtributos.Add(Repositorio.Usuarios.Parameters.DataAlt_usr, usr.UsrInfo.DataAlt_usr)

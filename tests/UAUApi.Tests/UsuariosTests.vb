@@ -35,20 +35,21 @@ Public Class UsuariosTests
 
     ''' <summary>
     ''' A new user is put in (a second one with the same login is refused), then its name is changed; put in and changed without a
-    ''' person linked (no CodPes_usr sent, or 0 on insert), it is saved with no person, not answered with a server error.
+    ''' person linked (no CodPes_usr sent, or 0 on insert), it is saved with no person, and changed without a change date (no
+    ''' DataAlt_usr sent), with no change date; neither is answered with a server error.
     ''' </summary>
     <Fact>
     Public Sub UsuarioEIncluidoEDepoisAlterado()
         Dim usuario = Function(acao As Integer, nome As String) JsonConvert.SerializeObject(New With {.tipo_acao = acao,
             .usr = New With {.UsrInfo = New With {.Login_usr = "U10011", .Nome_usr = nome, .Email_usr = "u10011@exemplo.com.br", .Senha_usr = "XK10011", .Status_usr = 0,
-            .Anexos_usr = 0, .RepresentaGrupo_usr = 0, .DataCad_usr = "2024-01-01", .DataAlt_usr = "2024-01-01", .DataloginUau_usr = "2024-01-01"}}})
+            .Anexos_usr = 0, .RepresentaGrupo_usr = 0, .DataCad_usr = "2024-01-01", .DataloginUau_usr = "2024-01-01"}}})
 
         Assert.True(JObject.Parse(api.Postar("Usuarios/GravarUsuario", usuario(0, "Bia 10011"))).Value(Of Boolean)("Sucesso"))
         Assert.Equal("Bia 10011", api.Executar("SELECT Nome_usr FROM Usuarios WHERE Login_usr = 'U10011' AND Email_usr = 'u10011@exemplo.com.br' AND CodPes_usr IS NULL"))
         Assert.False(JObject.Parse(api.Postar("Usuarios/GravarUsuario", usuario(0, "Outra"))).Value(Of Boolean)("Sucesso"))
 
         Assert.True(JObject.Parse(api.Postar("Usuarios/GravarUsuario", usuario(1, "Beatriz 10011"))).Value(Of Boolean)("Sucesso"))
-        Assert.Equal("Beatriz 10011", api.Executar("SELECT Nome_usr FROM Usuarios WHERE Login_usr = 'U10011' AND CodPes_usr IS NULL"))
+        Assert.Equal("Beatriz 10011", api.Executar("SELECT Nome_usr FROM Usuarios WHERE Login_usr = 'U10011' AND CodPes_usr IS NULL AND DataAlt_usr IS NULL"))
 
         Dim pessoaZero = JObject.Parse(usuario(0, "Caio 38010"))
         pessoaZero("usr")("UsrInfo")("Login_usr") = "U38010"
