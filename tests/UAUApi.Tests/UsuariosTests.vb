@@ -36,7 +36,7 @@ Public Class UsuariosTests
     ''' <summary>
     ''' A new user is put in (a second one with the same login is refused), then its name is changed; put in and changed without a
     ''' person linked (no CodPes_usr sent, or 0 on insert), it is saved with no person, and changed without a change date (no
-    ''' DataAlt_usr sent), with no change date; neither is answered with a server error.
+    ''' DataAlt_usr sent), with no change date (with one sent, with it); neither is answered with a server error.
     ''' </summary>
     <Fact>
     Public Sub UsuarioEIncluidoEDepoisAlterado()
@@ -50,6 +50,10 @@ Public Class UsuariosTests
 
         Assert.True(JObject.Parse(api.Postar("Usuarios/GravarUsuario", usuario(1, "Beatriz 10011"))).Value(Of Boolean)("Sucesso"))
         Assert.Equal("Beatriz 10011", api.Executar("SELECT Nome_usr FROM Usuarios WHERE Login_usr = 'U10011' AND CodPes_usr IS NULL AND DataAlt_usr IS NULL"))
+        Dim comData = JObject.Parse(usuario(1, "Bea 10011"))
+        comData("usr")("UsrInfo")("DataAlt_usr") = "2024-02-01"
+        Assert.True(JObject.Parse(api.Postar("Usuarios/GravarUsuario", comData.ToString())).Value(Of Boolean)("Sucesso"))
+        Assert.Equal("Bea 10011", api.Executar("SELECT Nome_usr FROM Usuarios WHERE Login_usr = 'U10011' AND DataAlt_usr IS NOT NULL"))
 
         Dim pessoaZero = JObject.Parse(usuario(0, "Caio 38010"))
         pessoaZero("usr")("UsrInfo")("Login_usr") = "U38010"
