@@ -649,7 +649,11 @@ Public Class ProspectTests
         Assert.Equal(0L, CLng(api.Executar("SELECT COUNT(*) FROM ProspectInteresseBairro WHERE NumPpt_pib = 45810")))
     End Sub
 
-    ''' <summary>A prospect's interest in two neighbourhoods of one city is saved, not refused as a city without neighbourhood repeated.</summary>
+    ''' <summary>
+    ''' A prospect's interest in two neighbourhoods of one city is saved, not refused as a city without neighbourhood repeated;
+    ''' sent again with no interest number (numeroInteresse), it is saved as a new interest with its product and
+    ''' neighbourhoods, not answered with a server error.
+    ''' </summary>
     <Fact>
     Public Sub InteresseEmDoisBairrosDaMesmaCidadeGravado()
         api.Permitir("CRPROSPECT")
@@ -663,15 +667,20 @@ Public Class ProspectTests
             "INSERT INTO Pessoas (Cod_pes, Nome_pes, Tipo_pes) VALUES (53002, 'Rui Vendas', 0)"}
             api.Executar(comando)
         Next
-        api.Postar("Prospect/GravarProspect", JsonConvert.SerializeObject(New With {
+        Dim gravar = Sub(interesse As Object) api.Postar("Prospect/GravarProspect", JsonConvert.SerializeObject(New With {
             .prospect = New With {.numeroProspect = 53000, .nomeProspect = "Ana Brito", .naturezaJuridica = 0, .cpfCnpj = "53000530070", .canalComunicacao = 53000,
                 .dataCadastro = "2024-05-02", .usuarioCadastro = "ANA", .numeroResponsavel = 53002},
             .permitirResponsavelSemEstrutura = True, .prospectTelefones = {New With {.ddd = "62", .telefone = "32225300", .tipoTelefone = 0, .principal = True}},
-            .prospectInteresse = New With {.numeroInteresse = 0, .dataCadastro = "2024-05-03", .interessadoEm = 1, .faixaPrecoInicial = 100000, .faixaPrecoFinal = 200000},
+            .prospectInteresse = interesse,
             .prospectInteresseProdutos = {New With {.numeroProduto = 53000}},
             .prospectInteresseBairros = {New With {.numeroCidade = 53000, .numeroBairro = 53000}, New With {.numeroCidade = 53000, .numeroBairro = 53001}}}))
 
+        gravar(New With {.numeroInteresse = 0, .dataCadastro = "2024-05-03", .interessadoEm = 1, .faixaPrecoInicial = 100000, .faixaPrecoFinal = 200000})
         Assert.Equal(2L, CLng(api.Executar("SELECT COUNT(*) FROM ProspectInteresseBairro WHERE NumPpt_pib = 53000")))
+
+        gravar(New With {.dataCadastro = "2024-05-04", .interessadoEm = 1, .faixaPrecoInicial = 100000, .faixaPrecoFinal = 200000})
+        Assert.Equal(2L, CLng(api.Executar("SELECT COUNT(*) FROM ProspectInteresseBairro WHERE NumPpt_pib = 53000 AND NumPpi_pib = 2")))
+        Assert.Equal(1L, CLng(api.Executar("SELECT COUNT(*) FROM ProspectInteresseProduto WHERE NumPpt_pip = 53000 AND NumPpi_pip = 2")))
     End Sub
 
     ''' <summary>

@@ -352,7 +352,7 @@ Namespace Prospect
                             ' Every product row is tied to the prospect number and to
                             ' prospectInteresse.numeroInteresse, so prospectInteresse must be set
                             ' whenever the product list is.
-                            .NumPpi_pip = prospectInteresse.numeroInteresse
+                            .NumPpi_pip = prospectInteresse.numeroInteresse.GetValueOrDefault()
                         End With
                         ' Rows are added in the order of the incoming list, and duplicates are
                         ' kept as separate rows.
@@ -387,7 +387,7 @@ Namespace Prospect
 
                             ' prospectInteresse must not be Nothing whenever the neighbourhood
                             ' list is given.
-                            .NumPpi_pib = prospectInteresse.numeroInteresse
+                            .NumPpi_pib = prospectInteresse.numeroInteresse.GetValueOrDefault()
                             .Num_Pib = num
                             .NumPpt_pib = numeroProspect
 
