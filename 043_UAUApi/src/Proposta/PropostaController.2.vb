@@ -611,8 +611,8 @@ Namespace Proposta
         End Function
 
         Public Function TraduzirRequestParcelasSelecionadas(numProposta As Integer, parcelas As List(Of Models.Proposta.ParcelaSelRenegociacaoRequest)) As List(Of String)
-            ' Each selected parcel becomes "proposal.key". For example, proposal 1234 and key 7
-            ' give "1234.7". A null list throws.
+            ' Each selected parcel becomes "proposal-key", as RenegociarProposta splits it. For
+            ' example, proposal 1234 and key 7 give "1234-7". A null list throws.
             Return parcelas.Select(Function(f) $"{numProposta}-{f.ChaveParcela}").ToList
         End Function
 #End Region
