@@ -373,7 +373,7 @@ Partial Public Class GerIntegracaoSPC
                 Continue While
             End If
 
-            ' True as soon as any operator record lists this Matricula; operators with no users
+            ' True as soon as any operator record lists this login; operators with no users
             ' never count.
             If dtoInadimplenciaOperador.Usuarios.Any(Function(user) user.Login = usuario) Then
                 Return True

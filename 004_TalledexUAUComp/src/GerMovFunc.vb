@@ -2702,7 +2702,7 @@ Public Class GerMovFunc
     End Function
 
     ''' <summary>
-    ''' Any type other than InicioAfastamento produces the termination text, dated with the
+    ''' Any type other than LicencaMaternidade produces the termination text, dated with the
     ''' return date.
     ''' </summary>
     Private Function PreencheDescricaoOcorrencia(ByVal bytTipoOcorrencia As Byte, ByVal oLicFunc As Repositorio.LicFuncInfo, ByVal repMotivoLic As Repositorio.MotivoLic) As String

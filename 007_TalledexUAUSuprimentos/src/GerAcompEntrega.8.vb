@@ -370,8 +370,8 @@ Partial Public Class GerAcompEntrega
 		Dim estoqueOr As FEstoque
 		Try
 			' The Like test is a membership check on the digits of tipo: "01" matches only
-			' when tipo is 0 or 1, which look for a Pendente row, and any other tipo looks for
-			' a Confirmado row.
+			' when tipo is 0 or 1, which look for a naoAcompanhado row, and any other tipo looks for
+			' an acompanhado row.
 			If "01" Like "*" & tipo & "*" Then
 				estoqueOr = gerenciadorEstoque.ConsultarEstoquePorInsumo(empresa, obra, processo, insumo, GerEstoque.statusEstoque.naoAcompanhado)
 			Else
@@ -401,7 +401,7 @@ Partial Public Class GerAcompEntrega
 						GerarFEstoqueCancelamentoEntrega(empresa, obra, processo, insumo, quantidade)
 					Else
 						' This searches the status opposite to the first lookup: tipo 1 first
-						' tried Pendente and now tries Confirmado, while tipo 3 did the
+						' tried naoAcompanhado and now tries acompanhado, while tipo 3 did the
 						' reverse.
 						If tipo = 1 Then
 							estoqueOr = gerenciadorEstoque.ConsultarEstoquePorInsumo(empresa, obra, processo, insumo, GerEstoque.statusEstoque.acompanhado)

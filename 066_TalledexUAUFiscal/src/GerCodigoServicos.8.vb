@@ -318,7 +318,7 @@ Partial Public Class GerCodigoServicos
                         'Não existe imposto adicionado
                         If index = -1 Then
                             ' Or, not OrElse, so the minimum query runs even for
-                            ' RetencaoAdicional. Those rows are always accepted here. Their merged
+                            ' CSRF. Those rows are always accepted here. Their merged
                             ' total is checked after the loop instead.
                             If VerificarDescontoMaiorValorMinimoRetencao(codigoEmpresa, numeroImposto, valorImposto) Or tipoRegimeTributario = TiposDeImpostoNotaFiscal.CSRF Then
                                 DescontoPoupupado = New DescontoImpostoCodigoServicoFiscal()

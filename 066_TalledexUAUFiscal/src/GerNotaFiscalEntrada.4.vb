@@ -218,7 +218,7 @@ Partial Public Class GerNotaFiscalEntrada
             mensErro = gerObras.VerificarUsuarioAcessoNaObra(loginUsrLogado, empresa, obra).Mensagem
             If Not String.IsNullOrEmpty(mensErro) Then Return mensErro
 
-            ' The user needs the Cadastrar permission on CLDOCFISC for this company and site.
+            ' The user needs the Inclusao permission on CLDOCFISC for this company and site.
             mensErro = gerPermissao.UsuarioPossuiPermissao(loginUsrLogado, empresa, obra, "CLDOCFISC", EnumPermissaoUAU.Inclusao).MensValidacao
             If Not String.IsNullOrEmpty(mensErro) Then Return mensErro
 

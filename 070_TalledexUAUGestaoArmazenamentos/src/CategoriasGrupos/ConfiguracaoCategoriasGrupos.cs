@@ -227,7 +227,7 @@ namespace Talledex.UAU.GestaoArmazenamentos.CategoriasGrupos
                 try
                 {
                     string mensagem = string.Empty;
-                    // The ref overload fills mensagem with the denial text, which is then shown to
+                    // The out overload fills mensagem with the denial text, which is then shown to
                     // the caller.
                     var isValid = UAUPermissao.ValidarPermissaoSemAlerta(RegrasAnexos.PROGRAMA_PERMISSAO, PermissaoAcesso.Deletar, out mensagem);
                     if (!isValid)

@@ -73,7 +73,7 @@ Namespace Aprovacao.Classes
 
                     listaEmpresasObrasCaso4 = estruturaEmp.casoAprovacaoToString(casosDeAprovacao(CasoAprovacaoPendente.Caso4), "")
                     If Not listaEmpresasObrasCaso4 = "" Then
-                        ' Cases 4 and 5 share the value-band query. The TipoDeAlcadaAprovador
+                        ' Cases 4 and 5 share the value-band query. The CasoAprovacaoPendente
                         ' argument decides how positions are checked.
                         CriarListaAprovacaoPendente = IIf(Not (CriarListaAprovacaoPendente = ""), CriarListaAprovacaoPendente + ",", CriarListaAprovacaoPendente) + ConsultarAprovacoesPendentesPorFaixa(listaEmpresasObrasCaso4, CasoAprovacaoPendente.Caso4)
                     End If

@@ -334,8 +334,8 @@ Namespace EFDREINF.Gerenciadoras
                 SQL.AppendLine("        	ON Empresa_nfe = ParteSocios.CodEmpresa  ")
                 SQL.AppendLine("        	AND CodPes_nfe = ParteSocios.Cod_Socio  ")
 
-                ' When generating, only items never reported or whose last event is EventoComErro
-                ' are taken. Otherwise items whose last event is EventoAEnviar are listed as well.
+                ' When generating, only items never reported or whose last event is Rejeitado
+                ' are taken. Otherwise items whose last event is NaoEnviado are listed as well.
                 ' Any other situation is excluded in both modes.
                 If gerando Then
                     SQL.AppendLine("		WHERE (EventoReinf.NumNF_evtrnf IS NULL ")

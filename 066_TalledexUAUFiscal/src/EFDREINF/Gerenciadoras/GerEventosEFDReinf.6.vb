@@ -168,7 +168,7 @@ Namespace EFDREINF.Gerenciadoras
                     SQL.AppendLine("	WHERE (EventoReinf.NumNF_evtrnf IS NULL ")
                     SQL.AppendLine(String.Format("	        OR (EventoReinf.NumNF_evtrnf IS NOT NULL AND Situacao_evtr = {0})) ", Int(Talledex.UAU.Fiscal.EFDREINF.Enumeradores.EnSituacaoEvento.Excluido)))
                 Else
-                    ' When consulting, invoices whose latest event is still in the Gerado status
+                    ' When consulting, invoices whose latest event is still in the NaoEnviado status
                     ' are also included.
                     SQL.AppendLine("	WHERE ((EventoReinf.NumNF_evtrnf IS NULL ")
                     SQL.AppendLine(String.Format("	        OR (EventoReinf.NumNF_evtrnf IS NOT NULL AND Situacao_evtr = {0})) ", Int(Talledex.UAU.Fiscal.EFDREINF.Enumeradores.EnSituacaoEvento.Excluido)))

@@ -238,7 +238,7 @@ Namespace EFDREINF.Gerenciadoras
                 sSQL.AppendLine(String.Format("    AND NotasFiscais.EmpresaEscr_nf in ({0}) ", empresasGrupo))
 
                 ' When generating, a note is included if it has no event or its latest event is
-                ' still Gerado. Otherwise a note whose latest event is Deletado is included too.
+                ' still NaoEnviado. Otherwise a note whose latest event is Excluido is included too.
                 If gerando Then
                     sSQL.AppendLine("    AND (EventoReinf.NumNF_evtrnf IS NULL ")
                     sSQL.AppendLine("    OR (EventoReinf.NumNF_evtrnf IS NOT NULL AND Situacao_evtr = " & Int(Talledex.UAU.Fiscal.EFDREINF.Enumeradores.EnSituacaoEvento.NaoEnviado) & ")) ")

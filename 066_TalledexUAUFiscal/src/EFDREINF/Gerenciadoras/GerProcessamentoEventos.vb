@@ -535,7 +535,7 @@ Namespace EFDREINF.Gerenciadoras
 
                 Dim retLote As v2_1_2.RetornoLoteEventosAssincrono.ReinfRetornoLoteEventosAssincrono = retorno.RetornoLoteEventos.retornoLoteEventosAssincrono
 
-                ' A response code of 3 is stored as comErro. Any other code is stored unchanged as
+                ' A response code of 3 is stored as Rejeitado. Any other code is stored unchanged as
                 ' the batch status.
                 gerLoteREINF.AtualizarRetornoLote(CodigoLote, retLote.dadosRecepcaoLote.protocoloEnvio, IIf(retLote.status.cdResposta = 3, EnSituacaoEvento.Rejeitado, retLote.status.cdResposta))
 
@@ -716,7 +716,7 @@ Namespace EFDREINF.Gerenciadoras
                                                                  GerMonitoreventos.GravarSituacaoEventoReinf(NumeroEvento, EnSituacaoEvento.Enviado, IIf(CodEvento = EnEventoREINF.R2099.ToString, evento.evtTotal.infoRecEv.nrProtEntr, evento.evtTotal.infoRecEv.nrRecArqBase))
 
                                                                  ' An accepted R9000 marks the event it points to
-                                                                 ' through NumEventoAlterado_evtr as Deletado. That
+                                                                 ' through NumEventoAlterado_evtr as Excluido. That
                                                                  ' number is then linked to the R9001 record, and
                                                                  ' with several R9000 in one return only the last
                                                                  ' target is kept.

@@ -164,8 +164,8 @@ Namespace EFDREINF.Eventos.Modelo
                     objeto = "ReinfEvtRetPF"
 
                     If Not .TagConcluida(tag) Then
-                        ' Entries of type Tag name a child group rather than a value; each child
-                        ' is registered by the calls after the query binding.
+                        ' Entries of type TipoComplexo name a child group rather than a value;
+                        ' each child is registered by the calls after the query binding.
                         .AdicionaDicionario(tag, objeto, "ideEvento", "ideEvento", EnumDicionario.EnTipoColuna.TipoComplexo, False)
 
                         .AdicionaDicionario(tag, objeto, "ideContri", "ideContri", EnumDicionario.EnTipoColuna.TipoComplexo, False)

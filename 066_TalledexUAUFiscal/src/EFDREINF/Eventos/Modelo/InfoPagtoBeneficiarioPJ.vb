@@ -181,7 +181,7 @@ Namespace EFDREINF.Eventos.Modelo
                     ' IdRegistro_evtr.
                     If Not .TagConcluida(tag) Then
 
-                        ' Agrupamento entries have no source column; they only mark where the
+                        ' TipoComplexo entries have no source column; they only mark where the
                         ' child groups filled below go inside the event.
                         .AdicionaDicionario(tag, tagKey, "ideEvento", String.Empty, Comp.Utilitarios.Dicionario.EnumDicionario.EnTipoColuna.TipoComplexo)
                         .AdicionaDicionario(tag, tagKey, "ideContri", String.Empty, Comp.Utilitarios.Dicionario.EnumDicionario.EnTipoColuna.TipoComplexo)
@@ -393,7 +393,7 @@ Namespace EFDREINF.Eventos.Modelo
                         .AdicionaDicionario(tag, tagKey, "nmBenef", "nmBenef")
                         .AdicionaDicionario(tag, tagKey, "isenImun", "isenImun", Comp.Utilitarios.Dicionario.EnumDicionario.EnTipoColuna.Byte)
                         .AdicionaDicionario(tag, tagKey, "ideEvtAdic", "ideEvtAdic")
-                        ' Complemento entries are filled by their own child query rather than by a
+                        ' Lista entries are filled by their own child query rather than by a
                         ' column of this row. idePgto is fed by ConsultarNatureza, bound below.
                         .AdicionaDicionario(tag, tagKey, "idePgto", String.Empty, Comp.Utilitarios.Dicionario.EnumDicionario.EnTipoColuna.Lista)
 
