@@ -37,8 +37,8 @@ Partial Public Class AtualizacaoInsumosEmLote
 
             If haAcordoVigente OrElse mudouConfirmadoParaPendente Then
 
-                ' The corporate agreement query runs only when Status went from 0 to 1 or
-                ' 'Confirmado?' went from 1 to 0. Otherwise validAcordoCorporativo stays False,
+                ' The corporate agreement query runs only when status went from 0 to 1 or
+                ' confirmado went from 1 to 0. Otherwise validAcordoCorporativo stays False,
                 ' and the flags below stay False too, so no message is produced.
                 validAcordoCorporativo = gerInsumos.ValidarAlteracaoInsumoComAcordoCorporativo(info.Cod_ins)
 

@@ -34,8 +34,8 @@ Namespace Localidade
 
                 resultado = gerLocal.ConsultarCidades(request.estado, request.cidade, request.nacao)
 
-                ' The Fill overload that takes an object reads it as an ADO Recordset or Record
-                ' and copies its rows into a table named "Cidades".
+                ' PreencherComRecordset reads the object as an ADO Recordset and copies its rows
+                ' into a table named "Cidades".
                 Global.Talledex.UAU.DAL.UAUADODBUtil.PreencherComRecordset(Ds1, resultado.DefaultView, "Cidades")
 
                 Return Utilitarios.RetornaDataSetJson(Ds1)

@@ -283,10 +283,8 @@ Namespace Pessoas
                 Dim ds As New DataSet
 
 
-                ' The Fill overload taking a DataSet, an Object and a table name reads from an ADO
-                ' Recordset or Record, so ConsultarPesFisComSalario has to return one. That is
-                ' also why the adapter needs no SelectCommand. The rows land in a DataTable named
-                ' PesFis.
+                ' PreencherComRecordset reads from an ADO Recordset, so ConsultarPesFisComSalario
+                ' has to return one. The rows land in a DataTable named PesFis.
                 Global.Talledex.UAU.DAL.UAUADODBUtil.PreencherComRecordset(ds, repGerPessoas.ConsultarPesFisComSalario(request.codigopessoa_fis), "PesFis")
 
                 Return RetornaDataSetJson(ds)

@@ -276,8 +276,8 @@ GROUP BY Dados.CodEmp_cfg"
                 Else
                     rs = CreateRecordsetByTable(sRet)
                     Global.Talledex.UAU.DAL.UAUADODBUtil.PreencherComRecordset(retDb, rs)
-                    ' The table is copied so the DataSet does not keep the DataTable that the
-                    ' adapter fills.
+                    ' The table is copied so the DataSet does not keep the DataTable that is
+                    ' filled.
                     ret.Tables.Add(retDb.Copy)
                     ' TableName is set by index, so this table must be added before the
                     ' received-payments table.
