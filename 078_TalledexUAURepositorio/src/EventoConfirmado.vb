@@ -380,8 +380,7 @@ Public Class EventoConfirmado
 
         Try
             Me.Where.WhereClauseReset()
-            ' With the Like operator, the value may carry SQL wildcards; plain text matches
-            ' only that exact type.
+            ' With the Equal operator, the value matches only that exact type.
             Me.Where.CodTipo_evtc.Operator = WhereParameter.Operand.Equal
             Me.Where.CodTipo_evtc.Value = tipoEvento
 

@@ -114,7 +114,7 @@ Public Class EventoPendente
     Public Sub CarregarPorTipo(tipoEvento As String)
         Try
             Me.Where.WhereClauseReset()
-            ' Unlike the other filters, the type code here is compared with the EqualToRTrim
+            ' Like the other filters, the type code here is compared with the Equal
             ' operand.
             Me.Where.CodTipo_evtp.Operator = DAL.WhereParameter.Operand.Equal
             Me.Where.CodTipo_evtp.Value = tipoEvento

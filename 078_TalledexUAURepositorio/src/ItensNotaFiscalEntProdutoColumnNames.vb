@@ -10,8 +10,7 @@ Partial Public MustInherit Class _ItensNotaFiscalEntProduto
 		''' Each property returns its own name as the literal column name. Callers take names from
 		''' here instead of typing the text, so a change here reaches them all. The members are
 		''' instance properties because the class is exposed to COM through ComClass, and COM
-		''' clients reach only instance members. ClassInterface None stops .NET from generating a
-		''' second class interface next to the one ComClass declares.
+		''' clients reach only instance members.
 		''' </summary>
 		Public ReadOnly Property Empresa_infep() As String
 			Get

@@ -26,7 +26,7 @@ Public Class TarifaAuditoriaCategoriaCap
 	End Property
 
 	''' <summary>
-	''' Callers going through IListable know this as CarregarDados, and the SQL runs as given.
+	''' Callers going through IListable know this as CarregarConsulta, and the SQL runs as given.
 	''' </summary>
 	Public Sub CarregarConsulta(ByVal query As String) Implements IListable.CarregarConsulta
 		Me.LoadFromSql(query)

@@ -1795,7 +1795,7 @@ End Sub
 			Get
 				' This returns the condition already registered under the plain column name. As a
 				' result, repeated reads through any JoinClause over the same join parameter share
-				' one condition. New conditions carry the table name "Aplicacao" and the And_
+				' one condition. New conditions carry the table name "Aplicacao" and the Equal
 				' operand.
 				If Me._clause.JoinConditions.ContainsKey(ColumnNames.Empresa_apl) then
 					Return Me._clause.JoinConditions.Item(ColumnNames.Empresa_apl)

@@ -1435,7 +1435,7 @@ Public MustInherit Class _ApuracaoCPRB
 
 #Region "Where Clause"
     ''' <summary>
-    ''' Filter builder bound to one entity. Each column property adds an EqualTo condition to that
+    ''' Filter builder bound to one entity. Each column property adds an Equal condition to that
     ''' entity's Query on first use.
     ''' </summary>
     <ComVisible(False)> _
@@ -1740,7 +1740,7 @@ Public MustInherit Class _ApuracaoCPRB
 
 
             ''' <summary>
-            ''' Every access creates and registers a new EqualTo condition. Reading Where.TearOff.X
+            ''' Every access creates and registers a new Equal condition. Reading Where.TearOff.X
             ''' twice therefore adds two conditions on the same column, while Where.X adds only one.
             ''' </summary>
             Public ReadOnly Property [Num_ApCprb]() As WhereParameter

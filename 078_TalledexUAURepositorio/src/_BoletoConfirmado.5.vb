@@ -478,7 +478,7 @@ Partial Public MustInherit Class _BoletoConfirmado
 
     ''' <summary>
     ''' This class implements _BoletoConfirmadoColumnNames for COM.
-    ''' COM clients therefore see only the members
+    ''' COM clients bound to it see only the members
     ''' declared on _BoletoConfirmadoColumnNames, and a public property added to the class alone is
     ''' invisible to them.
     ''' </summary>
@@ -691,8 +691,7 @@ Partial Public MustInherit Class _BoletoConfirmado
 
         ''' <summary>
         ''' The Implements clause is what routes the interface member, and so its DispId, to this
-        ''' property. Without it the getter would not be reachable from COM under
-        ''' ClassInterfaceType.None.
+        ''' property.
         ''' </summary>
         Public ReadOnly Property Banco_Bol() As String Implements _BoletoConfirmado.BoletoConfirmadoColumnNames._BoletoConfirmadoColumnNames.Banco_Bol
             Get

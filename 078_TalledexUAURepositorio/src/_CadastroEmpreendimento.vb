@@ -32,7 +32,7 @@ Public MustInherit Class _CadastroEmpreendimento
         lstParametros.Add(_CadastroEmpreendimento.Parameters.Emp_Empree, Emp_Empree)
 
         ' The declaration text built from lstParametros goes in front of the SELECT.
-        ' Declarations and query are sent together as one TEXTO command.
+        ' Declarations and query are sent together as one adCmdText command.
         Dim parametros As String = UAUADODBUtil.CriaDeclaracaoParametros(lstParametros)
         ' strWhereCondicao is still empty at this point, so the text ends in "WHERE ". The key
         ' condition is supplied only by the GetWherePrimaryKey result that is appended in the

@@ -49,8 +49,8 @@ Public MustInherit Class _ContaTributoParcela
 	
 		Public ReadOnly Property TipoCt_ctp() As WhereParameter
 			Get 
-				' The condition is created with Operand.Undefined; the comparison is set by the
-				' caller on the returned object.
+				' The condition is created with Operand.Equal; the caller can change the comparison
+				' on the returned object.
 				Dim where As WhereParameter = New WhereParameter(ColumnNames.TipoCt_ctp, Parameters.TipoCt_ctp, WhereParameter.Operand.Equal)
 				Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
 				Return where

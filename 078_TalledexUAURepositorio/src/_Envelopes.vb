@@ -715,7 +715,7 @@ Public MustInherit Class _Envelopes
         
 	
             ''' <summary>
-            ''' Every read creates a fresh WhereParameter with no operand and adds it to the query,
+            ''' Every read creates a fresh WhereParameter with the Equal operand and adds it to the query,
             ''' so reading this twice gives two conditions on the same column.
             ''' </summary>
             Public ReadOnly Property Num_env() As WhereParameter

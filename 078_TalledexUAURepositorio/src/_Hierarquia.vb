@@ -557,7 +557,7 @@ Public MustInherit Class _Hierarquia
 
 			Public ReadOnly Property Cod_hrq() As WhereParameter
 				Get
-					' Starts with the _Equal operand, and the condition is registered under this
+					' Starts with the Equal operand, and the condition is registered under this
 					' entity's QuerySource.
 					Dim where As WhereParameter = New WhereParameter(ColumnNames.Cod_hrq, Parameters.Cod_hrq, WhereParameter.Operand.Equal)
 					Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)

@@ -893,7 +893,7 @@ Public MustInherit Class _HistoricoAtualizacoes
 
             Public ReadOnly Property Num_hista() As WhereParameter
                 Get
-                    ' Every access creates and registers a new EqualTo parameter, so reading
+                    ' Every access creates and registers a new Equal parameter, so reading
                     ' this property twice adds two conditions on the column. The cached
                     ' properties of WhereClause call it once per column.
                     Dim whereParam As WhereParameter = New WhereParameter(ColumnNames.Num_hista, Parameters.Num_hista, WhereParameter.Operand.Equal)

@@ -26,7 +26,7 @@ Partial Public MustInherit Class _InsumosGeral
                         ' the create branch are not reapplied to it.
                         Return Me._clause.JoinConditions("TPagto_ins")
                     Else
-                        ' A new condition takes an empty string, the And_ operand, False,
+                        ' A new condition takes an empty string, the Equal operand, False,
                         ' Nothing and "InsumosGeral" without the leading underscore of this
                         ' class name. Only a condition created here gets these values; one
                         ' already in the clause is returned as it stands.

@@ -976,7 +976,7 @@ Public MustInherit Class _ItensSolicitacaoAprovacaoPlanejamento
 			''' </summary>
 			Public ReadOnly Property Num_isap() As WhereParameter
 				Get
-					' All tear-off conditions start as _Equal. Callers change the operand and
+					' All tear-off conditions start as Equal. Callers change the operand and
 					' value on the returned WhereParameter before loading.
 					Dim where As WhereParameter = New WhereParameter(ColumnNames.Num_isap, Parameters.Num_isap, WhereParameter.Operand.Equal)
 					' The condition is tied to QuerySource, so it filters this table even when

@@ -759,7 +759,7 @@ Partial Public MustInherit Class _Manutencao
 
             Public ReadOnly Property Num_Mnt() As WhereParameter
                 Get
-                    ' The default operand is EqualTo. The condition is registered before it is
+                    ' The default operand is Equal. The condition is registered before it is
                     ' returned, so it takes part in the query even if the caller sets nothing
                     ' on it.
                     Dim where As WhereParameter = New WhereParameter(ColumnNames.Num_Mnt, Parameters.Num_Mnt, WhereParameter.Operand.Equal)
@@ -1484,7 +1484,7 @@ Partial Public MustInherit Class _Manutencao
                         where = Me._clause.JoinConditions.Item(ColumnNames.Num_Mnt)
                     Else 
                         ' Conditions created here carry "Manutencao" as their table name and
-                        ' EqualTo as their operand.
+                        ' Equal as their operand.
                         where = New JoinCondition(ColumnNames.Num_Mnt, Parameters.Num_Mnt, "", WhereParameter.Operand.Equal, False, Nothing, "Manutencao")
                         Me._clause.AddJoinCondition(where)                        
                     End If
@@ -1725,7 +1725,7 @@ Partial Public MustInherit Class _Manutencao
 
         ''' <summary>
         ''' Finds or creates a condition that compares a column of this joined table with the
-        ''' column named by ColumnParameter. Operand defaults to EqualTo.
+        ''' column named by ColumnParameter. Operand defaults to Equal.
         ''' </summary>
         Public Function AddJoinCondition(FromJoinClause as JoinClause, ColumnParameter As Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal ) As JoinCondition
 

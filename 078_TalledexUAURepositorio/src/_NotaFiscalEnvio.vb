@@ -819,7 +819,7 @@ Public MustInherit Class _NotaFiscalEnvio
 			If _joinparameter.JoinConditions.ContainsKey(JoinColName) then
 				retorno = _joinparameter.JoinConditions(JoinColName)
 			else
-				' The condition is always created with AND.
+				' The condition is always created with Equal.
 				retorno = New JoinCondition(JoinColName, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
 				_joinparameter.AddJoinCondition(retorno)		
 			End If

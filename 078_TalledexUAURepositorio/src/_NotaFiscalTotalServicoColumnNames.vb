@@ -15,7 +15,7 @@ Partial Public Class _NotaFiscalTotalServico
            '''</summary>
            Public ReadOnly Property Empresa_nfts As String
                Get
-                   ' This class is a ComClass with ClassInterfaceType.None, so COM clients see
+                   ' This class is a ComClass, so COM clients see
                    ' the interface that ComClass generates rather than an automatic class
                    ' interface. These are instance properties rather than Shared constants,
                    ' because COM exposes only instance members. Each one returns its own name as

@@ -810,7 +810,7 @@ Public MustInherit Class _NotasFiscaisEntXML
 	
 		    Public ReadOnly Property Identificador_nfe() As WhereParameter
 			    Get
-				    ' Every read creates a new condition with operand Igual_a and registers it
+				    ' Every read creates a new condition with operand Equal and registers it
 				    ' under QuerySource. A caller that wants one condition must keep the
 				    ' returned object rather than read the property again.
 				    Dim where As WhereParameter = New WhereParameter(ColumnNames.Identificador_nfe, Parameters.Identificador_nfe, WhereParameter.Operand.Equal)

@@ -27,7 +27,7 @@ Partial Public MustInherit Class _PendenciaFinanceiraHCM
                     Else
                         ' Every property here builds its condition with the same arguments
                         ' apart from the column name and its Parameters member. That is an
-                        ' empty third argument, the And_ operand, False, Nothing and the
+                        ' empty third argument, the Equal operand, False, Nothing and the
                         ' string "PendenciaFinanceiraHCM". Two conditions from this wrapper
                         ' differ only in column at creation.
                         Dim joinCond As JoinCondition = New JoinCondition("ObsTit_pfh", Parameters.ObsTit_pfh, String.Empty, WhereParameter.Operand.Equal, False, Nothing, "PendenciaFinanceiraHCM")

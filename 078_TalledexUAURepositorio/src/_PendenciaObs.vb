@@ -1242,7 +1242,7 @@ Public MustInherit Class _PendenciaObs
 	
 			Public ReadOnly Property Num_pdo() As WhereParameter
 				Get
-					' Each read creates an EqualTo condition and adds it under QuerySource, so two
+					' Each read creates an Equal condition and adds it under QuerySource, so two
 					' reads add two conditions.
 					Dim where As WhereParameter = new WhereParameter(ColumnNames.Num_pdo, Parameters.Num_pdo, WhereParameter.Operand.Equal)
 					Me._clause._entity.Query.AddWhereParemeter(_clause._entity.QuerySource, where)

@@ -37,7 +37,7 @@ Public MustInherit Class _PlanoSaudeDescontos
         End Property
 
         ''' <summary>
-        ''' The first access registers an EqualTo filter on the query and caches it, and later
+        ''' The first access registers an Equal filter on the query and caches it, and later
         ''' accesses return that same parameter without adding another. To put a second condition on
         ''' the same column, such as both ends of a range, use TearOff.CodPlano_psd, which adds a
         ''' new parameter every time.
@@ -290,7 +290,7 @@ Public MustInherit Class _PlanoSaudeDescontos
             Public ReadOnly Property CodPlano_psd() As WhereParameter
                 Get
                     ' The filter is registered against the entity's QuerySource and starts with
-                    ' the EqualTo operand.
+                    ' the Equal operand.
                     Dim where As WhereParameter = New WhereParameter("CodPlano_psd", PlanoSaudeDescontos.Parameters.CodPlano_psd, WhereParameter.Operand.Equal)
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
                     Return where
@@ -1215,7 +1215,7 @@ Public MustInherit Class _PlanoSaudeDescontos
                         where = Me._clause.JoinConditions("CodPlano_psd")
                     Else
                         ' The last argument names this table, PlanoSaudeDescontos, as the side the
-                        ' column belongs to. The condition starts with the EqualTo operand.
+                        ' column belongs to. The condition starts with the Equal operand.
                         where = New JoinCondition("CodPlano_psd", _PlanoSaudeDescontos.Parameters.CodPlano_psd, "", WhereParameter.Operand.Equal, False, Nothing, "PlanoSaudeDescontos")
                         Me._clause.AddJoinCondition(where)
                     End If

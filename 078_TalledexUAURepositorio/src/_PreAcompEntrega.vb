@@ -1223,7 +1223,7 @@ Public MustInherit Class _PreAcompEntrega
 						where = _clause.JoinConditions("Num_pae")
 					else
 											' The condition names "PreAcompEntrega" as its table
-											' and always uses AND.
+											' and always uses Equal.
 											where = New JoinCondition(PreAcompEntrega.ColumnNames.Num_pae, Parameters.Num_pae,
 														"", WhereParameter.Operand.Equal, False, Nothing, "PreAcompEntrega")	
 						_clause.AddJoinCondition(where)
@@ -1576,7 +1576,7 @@ Public MustInherit Class _PreAcompEntrega
 		''' </summary>
 		''' <param name="FromJoinClause">Base para comparaçăo de Join. Se informado o valor <c>null</c>, a comparaçăo será feita na tabela base da Query.</param>
 		''' <param name="ColumnParameter">Parâmetro representando a coluna a ser comparada com a coluna <paramref name="ColumnParameter"/> da tabela <typeparamref name="FromJoinClause"/></param>
-		''' <param name="Operand">Operador de comparaçăo. O padrăo é 'AND'</param>
+		''' <param name="Operand">Operador de comparaçăo. O padrăo é 'Equal'</param>
 		''' <returns>Retorna o objeto da classe <c>JoinCondition</c> representando a condiçăo de join</returns>
 		''' <remarks></remarks>
 		''' <seealso cref="JoinCondition" />

@@ -487,7 +487,7 @@ Partial Public MustInherit Class _RecebePgtoDiv
 
         ''' <summary>
         ''' Column names exposed to COM through _RecebePgtoDivColumnNames.
-        ''' ClassInterfaceType.None means COM clients reach these members only through that
+        ''' COM clients reach these members through that
         ''' interface, so every column needs a property both here and in the interface. Each
         ''' string must match the database column spelling exactly, as the string literals
         ''' passed to IsColumnNull in GetInfoData do.

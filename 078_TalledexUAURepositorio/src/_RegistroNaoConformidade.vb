@@ -2154,7 +2154,7 @@ Public MustInherit Class _RegistroNaoConformidade
 
 			Public ReadOnly Property Num_RNConf() As Talledex.UAU.DAL.WhereParameter
 				Get
-					' The operand is always EqualsTo here. The parameter comes from Parameters, so
+					' The operand is always Equal here. The parameter comes from Parameters, so
 					' its type and size match the column.
 					Dim where As Talledex.UAU.DAL.WhereParameter = New Talledex.UAU.DAL.WhereParameter(ColumnNames.Num_RNConf, Parameters.Num_RNConf, Talledex.UAU.DAL.WhereParameter.Operand.Equal)
 					' Registered under QuerySource, the table name set in the constructor.

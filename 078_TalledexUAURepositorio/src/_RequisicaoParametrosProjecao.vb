@@ -1117,7 +1117,7 @@ Public MustInherit Class _RequisicaoParametrosProjecao
             End Sub
 	
         ''' <summary>
-        ''' Every read creates a new EqualTo condition and registers it on the query. Reading
+        ''' Every read creates a new Equal condition and registers it on the query. Reading
         ''' TearOff.Empresa_rpp twice adds two conditions on the same column, for example for a
         ''' range. WhereClause.Empresa_rpp caches the first one and returns it on later reads.
         ''' </summary>
