@@ -380,8 +380,9 @@ Public Class EventoConfirmado
 
         Try
             Me.Where.WhereClauseReset()
-            ' With the Equal operator, the value matches only that exact type.
-            Me.Where.CodTipo_evtc.Operator = WhereParameter.Operand.Equal
+            ' With the Like operator, the value may carry SQL wildcards; plain text matches
+            ' only that exact type.
+            Me.Where.CodTipo_evtc.Operator = WhereParameter.Operand.Like
             Me.Where.CodTipo_evtc.Value = tipoEvento
 
             Me.LoadEventoConfirmado(New List(Of WhereParameter) From {Me.Where.CodTipo_evtc})
