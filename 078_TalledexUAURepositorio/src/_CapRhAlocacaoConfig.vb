@@ -849,7 +849,7 @@ Public MustInherit Class _CapRhAlocacaoConfig
             ''' </summary>
             Public ReadOnly Property Anexo_CapRhAlocC() As WhereParameter
                 Get
-                    Dim parameter As WhereParameter = New WhereParameter(ColumnNames.Anexo_CapRhAlocC, Parameters.Anexo_CapRhAlocC, WhereParameter.Operand.Equal)
+                    Dim parameter As WhereParameter = New WhereParameter(ColumnNames.Anexo_CapRhAlocC, Parameters.Anexo_CapRhAlocC, WhereParameter.Operand.None)
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, parameter)
                     Return parameter
                 End Get
@@ -857,7 +857,7 @@ Public MustInherit Class _CapRhAlocacaoConfig
 
             Public ReadOnly Property Num_CapRhAlocC() As WhereParameter
                 Get
-                    Dim parameter As WhereParameter = New WhereParameter(ColumnNames.Num_CapRhAlocC, Parameters.Num_CapRhAlocC, WhereParameter.Operand.Equal)
+                    Dim parameter As WhereParameter = New WhereParameter(ColumnNames.Num_CapRhAlocC, Parameters.Num_CapRhAlocC, WhereParameter.Operand.None)
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, parameter)
                     Return parameter
                 End Get
@@ -865,7 +865,7 @@ Public MustInherit Class _CapRhAlocacaoConfig
 
             Public ReadOnly Property Empresa_CapRhAlocC() As WhereParameter
                 Get
-                    Dim parameter As WhereParameter = New WhereParameter(ColumnNames.Empresa_CapRhAlocC, Parameters.Empresa_CapRhAlocC, WhereParameter.Operand.Equal)
+                    Dim parameter As WhereParameter = New WhereParameter(ColumnNames.Empresa_CapRhAlocC, Parameters.Empresa_CapRhAlocC, WhereParameter.Operand.None)
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, parameter)
                     Return parameter
                 End Get
@@ -873,7 +873,7 @@ Public MustInherit Class _CapRhAlocacaoConfig
 
             Public ReadOnly Property AlocacaoDiasTrabDesc_CapRhAlocC() As WhereParameter
                 Get
-                    Dim parameter As WhereParameter = New WhereParameter(ColumnNames.AlocacaoDiasTrabDesc_CapRhAlocC, Parameters.AlocacaoDiasTrabDesc_CapRhAlocC, WhereParameter.Operand.Equal)
+                    Dim parameter As WhereParameter = New WhereParameter(ColumnNames.AlocacaoDiasTrabDesc_CapRhAlocC, Parameters.AlocacaoDiasTrabDesc_CapRhAlocC, WhereParameter.Operand.None)
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, parameter)
                     Return parameter
                 End Get
@@ -881,7 +881,7 @@ Public MustInherit Class _CapRhAlocacaoConfig
 
             Public ReadOnly Property DataInicio_CapRhAlocC() As WhereParameter
                 Get
-                    Dim parameter As WhereParameter = New WhereParameter(ColumnNames.DataInicio_CapRhAlocC, Parameters.DataInicio_CapRhAlocC, WhereParameter.Operand.Equal)
+                    Dim parameter As WhereParameter = New WhereParameter(ColumnNames.DataInicio_CapRhAlocC, Parameters.DataInicio_CapRhAlocC, WhereParameter.Operand.None)
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, parameter)
                     Return parameter
                 End Get
@@ -889,7 +889,7 @@ Public MustInherit Class _CapRhAlocacaoConfig
 
             Public ReadOnly Property DataTermino_CapRhAlocC() As WhereParameter
                 Get
-                    Dim parameter As WhereParameter = New WhereParameter(ColumnNames.DataTermino_CapRhAlocC, Parameters.DataTermino_CapRhAlocC, WhereParameter.Operand.Equal)
+                    Dim parameter As WhereParameter = New WhereParameter(ColumnNames.DataTermino_CapRhAlocC, Parameters.DataTermino_CapRhAlocC, WhereParameter.Operand.None)
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, parameter)
                     Return parameter
                 End Get
@@ -897,7 +897,7 @@ Public MustInherit Class _CapRhAlocacaoConfig
 
             Public ReadOnly Property DataCad_CapRhAlocC() As WhereParameter
                 Get
-                    Dim parameter As WhereParameter = New WhereParameter(ColumnNames.DataCad_CapRhAlocC, Parameters.DataCad_CapRhAlocC, WhereParameter.Operand.Equal)
+                    Dim parameter As WhereParameter = New WhereParameter(ColumnNames.DataCad_CapRhAlocC, Parameters.DataCad_CapRhAlocC, WhereParameter.Operand.None)
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, parameter)
                     Return parameter
                 End Get
@@ -905,7 +905,7 @@ Public MustInherit Class _CapRhAlocacaoConfig
 
             Public ReadOnly Property UsrCad_CapRhAlocC() As WhereParameter
                 Get
-                    Dim parameter As WhereParameter = New WhereParameter(ColumnNames.UsrCad_CapRhAlocC, Parameters.UsrCad_CapRhAlocC, WhereParameter.Operand.Equal)
+                    Dim parameter As WhereParameter = New WhereParameter(ColumnNames.UsrCad_CapRhAlocC, Parameters.UsrCad_CapRhAlocC, WhereParameter.Operand.None)
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, parameter)
                     Return parameter
                 End Get
@@ -1275,7 +1275,7 @@ Public MustInherit Class _CapRhAlocacaoConfig
             Me._joinparameter.JoinConditions.Clear()
         End Sub
 
-        Public Function AddJoinCondition(FromJoinClause As JoinClause, ColumnParameter As UAUADODB.Parameter, Optional Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition
+        Public Function AddJoinCondition(FromJoinClause As JoinClause, ColumnParameter As UAUADODB.Parameter, Optional Operand As WhereParameter.Operand = WhereParameter.Operand.None) As JoinCondition
 
             Dim join As JoinCondition
             Dim fromwhom As String
@@ -1289,7 +1289,7 @@ Public MustInherit Class _CapRhAlocacaoConfig
             If Me._joinparameter.JoinConditions.ContainsKey(fromwhom) Then
                 join = Me._joinparameter.JoinConditions(fromwhom)
             Else
-                join = New JoinCondition(fromwhom, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                join = New JoinCondition(fromwhom, ColumnParameter, "", WhereParameter.Operand.None, False, Nothing, Nothing)
                 Me._joinparameter.AddJoinCondition(join)
             End If
 
@@ -1400,7 +1400,7 @@ Public MustInherit Class _CapRhAlocacaoConfig
                     If Me._clause.JoinConditions.ContainsKey("Anexo_CapRhAlocC") Then
                         condition = Me._clause.JoinConditions("Anexo_CapRhAlocC")
                     Else
-                        condition = New JoinCondition("Anexo_CapRhAlocC", _CapRhAlocacaoConfig.Parameters.Anexo_CapRhAlocC, "", WhereParameter.Operand.Equal, False, Nothing, "CapRhAlocacaoConfig")
+                        condition = New JoinCondition("Anexo_CapRhAlocC", _CapRhAlocacaoConfig.Parameters.Anexo_CapRhAlocC, "", WhereParameter.Operand.None, False, Nothing, "CapRhAlocacaoConfig")
                         Me._clause.AddJoinCondition(condition)
                     End If
                     Return condition
@@ -1413,7 +1413,7 @@ Public MustInherit Class _CapRhAlocacaoConfig
                     If Me._clause.JoinConditions.ContainsKey("Num_CapRhAlocC") Then
                         condition = Me._clause.JoinConditions("Num_CapRhAlocC")
                     Else
-                        condition = New JoinCondition("Num_CapRhAlocC", _CapRhAlocacaoConfig.Parameters.Num_CapRhAlocC, "", WhereParameter.Operand.Equal, False, Nothing, "CapRhAlocacaoConfig")
+                        condition = New JoinCondition("Num_CapRhAlocC", _CapRhAlocacaoConfig.Parameters.Num_CapRhAlocC, "", WhereParameter.Operand.None, False, Nothing, "CapRhAlocacaoConfig")
                         Me._clause.AddJoinCondition(condition)
                     End If
                     Return condition
@@ -1426,7 +1426,7 @@ Public MustInherit Class _CapRhAlocacaoConfig
                     If Me._clause.JoinConditions.ContainsKey("Empresa_CapRhAlocC") Then
                         condition = Me._clause.JoinConditions("Empresa_CapRhAlocC")
                     Else
-                        condition = New JoinCondition("Empresa_CapRhAlocC", _CapRhAlocacaoConfig.Parameters.Empresa_CapRhAlocC, "", WhereParameter.Operand.Equal, False, Nothing, "CapRhAlocacaoConfig")
+                        condition = New JoinCondition("Empresa_CapRhAlocC", _CapRhAlocacaoConfig.Parameters.Empresa_CapRhAlocC, "", WhereParameter.Operand.None, False, Nothing, "CapRhAlocacaoConfig")
                         Me._clause.AddJoinCondition(condition)
                     End If
                     Return condition
@@ -1439,7 +1439,7 @@ Public MustInherit Class _CapRhAlocacaoConfig
                     If Me._clause.JoinConditions.ContainsKey("AlocacaoDiasTrabDesc_CapRhAlocC") Then
                         condition = Me._clause.JoinConditions("AlocacaoDiasTrabDesc_CapRhAlocC")
                     Else
-                        condition = New JoinCondition("AlocacaoDiasTrabDesc_CapRhAlocC", _CapRhAlocacaoConfig.Parameters.AlocacaoDiasTrabDesc_CapRhAlocC, "", WhereParameter.Operand.Equal, False, Nothing, "CapRhAlocacaoConfig")
+                        condition = New JoinCondition("AlocacaoDiasTrabDesc_CapRhAlocC", _CapRhAlocacaoConfig.Parameters.AlocacaoDiasTrabDesc_CapRhAlocC, "", WhereParameter.Operand.None, False, Nothing, "CapRhAlocacaoConfig")
                         Me._clause.AddJoinCondition(condition)
                     End If
                     Return condition
@@ -1452,7 +1452,7 @@ Public MustInherit Class _CapRhAlocacaoConfig
                     If Me._clause.JoinConditions.ContainsKey("DataInicio_CapRhAlocC") Then
                         condition = Me._clause.JoinConditions("DataInicio_CapRhAlocC")
                     Else
-                        condition = New JoinCondition("DataInicio_CapRhAlocC", _CapRhAlocacaoConfig.Parameters.DataInicio_CapRhAlocC, "", WhereParameter.Operand.Equal, False, Nothing, "CapRhAlocacaoConfig")
+                        condition = New JoinCondition("DataInicio_CapRhAlocC", _CapRhAlocacaoConfig.Parameters.DataInicio_CapRhAlocC, "", WhereParameter.Operand.None, False, Nothing, "CapRhAlocacaoConfig")
                         Me._clause.AddJoinCondition(condition)
                     End If
                     Return condition
@@ -1465,7 +1465,7 @@ Public MustInherit Class _CapRhAlocacaoConfig
                     If Me._clause.JoinConditions.ContainsKey("DataTermino_CapRhAlocC") Then
                         condition = Me._clause.JoinConditions("DataTermino_CapRhAlocC")
                     Else
-                        condition = New JoinCondition("DataTermino_CapRhAlocC", _CapRhAlocacaoConfig.Parameters.DataTermino_CapRhAlocC, "", WhereParameter.Operand.Equal, False, Nothing, "CapRhAlocacaoConfig")
+                        condition = New JoinCondition("DataTermino_CapRhAlocC", _CapRhAlocacaoConfig.Parameters.DataTermino_CapRhAlocC, "", WhereParameter.Operand.None, False, Nothing, "CapRhAlocacaoConfig")
                         Me._clause.AddJoinCondition(condition)
                     End If
                     Return condition
@@ -1478,7 +1478,7 @@ Public MustInherit Class _CapRhAlocacaoConfig
                     If Me._clause.JoinConditions.ContainsKey("DataCad_CapRhAlocC") Then
                         condition = Me._clause.JoinConditions("DataCad_CapRhAlocC")
                     Else
-                        condition = New JoinCondition("DataCad_CapRhAlocC", _CapRhAlocacaoConfig.Parameters.DataCad_CapRhAlocC, "", WhereParameter.Operand.Equal, False, Nothing, "CapRhAlocacaoConfig")
+                        condition = New JoinCondition("DataCad_CapRhAlocC", _CapRhAlocacaoConfig.Parameters.DataCad_CapRhAlocC, "", WhereParameter.Operand.None, False, Nothing, "CapRhAlocacaoConfig")
                         Me._clause.AddJoinCondition(condition)
                     End If
                     Return condition
@@ -1491,7 +1491,7 @@ Public MustInherit Class _CapRhAlocacaoConfig
                     If Me._clause.JoinConditions.ContainsKey("UsrCad_CapRhAlocC") Then
                         condition = Me._clause.JoinConditions("UsrCad_CapRhAlocC")
                     Else
-                        condition = New JoinCondition("UsrCad_CapRhAlocC", _CapRhAlocacaoConfig.Parameters.UsrCad_CapRhAlocC, "", WhereParameter.Operand.Equal, False, Nothing, "CapRhAlocacaoConfig")
+                        condition = New JoinCondition("UsrCad_CapRhAlocC", _CapRhAlocacaoConfig.Parameters.UsrCad_CapRhAlocC, "", WhereParameter.Operand.None, False, Nothing, "CapRhAlocacaoConfig")
                         Me._clause.AddJoinCondition(condition)
                     End If
                     Return condition
