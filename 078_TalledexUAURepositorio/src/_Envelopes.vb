@@ -715,12 +715,12 @@ Public MustInherit Class _Envelopes
         
 	
             ''' <summary>
-            ''' Every read creates a fresh WhereParameter with the Equal operand and adds it to the query,
+            ''' Every read creates a fresh WhereParameter with no operand and adds it to the query,
             ''' so reading this twice gives two conditions on the same column.
             ''' </summary>
             Public ReadOnly Property Num_env() As WhereParameter
                 Get
-                    Dim where As WhereParameter = New WhereParameter(ColumnNames.Num_env, Parameters.Num_env, WhereParameter.Operand.Equal)
+                    Dim where As WhereParameter = New WhereParameter(ColumnNames.Num_env, Parameters.Num_env, WhereParameter.Operand.None)
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
                     Return where
                 End Get
@@ -728,7 +728,7 @@ Public MustInherit Class _Envelopes
 
             Public ReadOnly Property NumInt_env() As WhereParameter
                 Get
-                    Dim where As WhereParameter = New WhereParameter(ColumnNames.NumInt_env, Parameters.NumInt_env, WhereParameter.Operand.Equal)
+                    Dim where As WhereParameter = New WhereParameter(ColumnNames.NumInt_env, Parameters.NumInt_env, WhereParameter.Operand.None)
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
                     Return where
                 End Get
@@ -736,7 +736,7 @@ Public MustInherit Class _Envelopes
 
             Public ReadOnly Property NumExterno_env() As WhereParameter
                 Get
-                    Dim where As WhereParameter = New WhereParameter(ColumnNames.NumExterno_env, Parameters.NumExterno_env, WhereParameter.Operand.Equal)
+                    Dim where As WhereParameter = New WhereParameter(ColumnNames.NumExterno_env, Parameters.NumExterno_env, WhereParameter.Operand.None)
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
                     Return where
                 End Get
@@ -744,7 +744,7 @@ Public MustInherit Class _Envelopes
 
             Public ReadOnly Property ParametrosExterno_env() As WhereParameter
                 Get
-                    Dim where As WhereParameter = New WhereParameter(ColumnNames.ParametrosExterno_env, Parameters.ParametrosExterno_env, WhereParameter.Operand.Equal)
+                    Dim where As WhereParameter = New WhereParameter(ColumnNames.ParametrosExterno_env, Parameters.ParametrosExterno_env, WhereParameter.Operand.None)
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
                     Return where
                 End Get
@@ -752,7 +752,7 @@ Public MustInherit Class _Envelopes
 
             Public ReadOnly Property Descricao_env() As WhereParameter
                 Get
-                    Dim where As WhereParameter = New WhereParameter(ColumnNames.Descricao_env, Parameters.Descricao_env, WhereParameter.Operand.Equal)
+                    Dim where As WhereParameter = New WhereParameter(ColumnNames.Descricao_env, Parameters.Descricao_env, WhereParameter.Operand.None)
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
                     Return where
                 End Get
@@ -760,7 +760,7 @@ Public MustInherit Class _Envelopes
 
             Public ReadOnly Property UsrCad_env() As WhereParameter
                 Get
-                    Dim where As WhereParameter = New WhereParameter(ColumnNames.UsrCad_env, Parameters.UsrCad_env, WhereParameter.Operand.Equal)
+                    Dim where As WhereParameter = New WhereParameter(ColumnNames.UsrCad_env, Parameters.UsrCad_env, WhereParameter.Operand.None)
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
                     Return where
                 End Get
@@ -768,7 +768,7 @@ Public MustInherit Class _Envelopes
 
             Public ReadOnly Property DataCad_env() As WhereParameter
                 Get
-                    Dim where As WhereParameter = New WhereParameter(ColumnNames.DataCad_env, Parameters.DataCad_env, WhereParameter.Operand.Equal)
+                    Dim where As WhereParameter = New WhereParameter(ColumnNames.DataCad_env, Parameters.DataCad_env, WhereParameter.Operand.None)
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
                     Return where
                 End Get
@@ -776,7 +776,7 @@ Public MustInherit Class _Envelopes
 
             Public ReadOnly Property UsrAlt_env() As WhereParameter
                 Get
-                    Dim where As WhereParameter = New WhereParameter(ColumnNames.UsrAlt_env, Parameters.UsrAlt_env, WhereParameter.Operand.Equal)
+                    Dim where As WhereParameter = New WhereParameter(ColumnNames.UsrAlt_env, Parameters.UsrAlt_env, WhereParameter.Operand.None)
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
                     Return where
                 End Get
@@ -784,7 +784,7 @@ Public MustInherit Class _Envelopes
 
             Public ReadOnly Property DataAlt_env() As WhereParameter
                 Get
-                    Dim where As WhereParameter = New WhereParameter(ColumnNames.DataAlt_env, Parameters.DataAlt_env, WhereParameter.Operand.Equal)
+                    Dim where As WhereParameter = New WhereParameter(ColumnNames.DataAlt_env, Parameters.DataAlt_env, WhereParameter.Operand.None)
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
                     Return where
                 End Get
@@ -792,7 +792,7 @@ Public MustInherit Class _Envelopes
 
             Public ReadOnly Property Status_env() As WhereParameter
                 Get
-                    Dim where As WhereParameter = New WhereParameter(ColumnNames.Status_env, Parameters.Status_env, WhereParameter.Operand.Equal)
+                    Dim where As WhereParameter = New WhereParameter(ColumnNames.Status_env, Parameters.Status_env, WhereParameter.Operand.None)
                     Me._clause._entity.Query.AddWhereParemeter(Me._clause._entity.QuerySource, where)
                     Return where
                 End Get
@@ -1217,7 +1217,7 @@ Public MustInherit Class _Envelopes
 
                     Else
 
-                        where = New JoinCondition("Num_env", Parameters.Num_env, String.Empty, WhereParameter.Operand.Equal, false, nothing, "Envelopes")
+                        where = New JoinCondition("Num_env", Parameters.Num_env, String.Empty, WhereParameter.Operand.None, false, nothing, "Envelopes")
                         Me._clause.AddJoinCondition(where)
 
                     End If     
@@ -1235,7 +1235,7 @@ Public MustInherit Class _Envelopes
 
                     Else
 
-                        where = New JoinCondition("NumInt_env", Parameters.NumInt_env, String.Empty, WhereParameter.Operand.Equal, false, nothing, "Envelopes")
+                        where = New JoinCondition("NumInt_env", Parameters.NumInt_env, String.Empty, WhereParameter.Operand.None, false, nothing, "Envelopes")
                         Me._clause.AddJoinCondition(where)
 
                     End If     
@@ -1253,7 +1253,7 @@ Public MustInherit Class _Envelopes
 
                     Else
 
-                        where = New JoinCondition("NumExterno_env", Parameters.NumExterno_env, String.Empty, WhereParameter.Operand.Equal, false, nothing, "Envelopes")
+                        where = New JoinCondition("NumExterno_env", Parameters.NumExterno_env, String.Empty, WhereParameter.Operand.None, false, nothing, "Envelopes")
                         Me._clause.AddJoinCondition(where)
 
                     End If     
@@ -1271,7 +1271,7 @@ Public MustInherit Class _Envelopes
 
                     Else
 
-                        where = New JoinCondition("ParametrosExterno_env", Parameters.ParametrosExterno_env, String.Empty, WhereParameter.Operand.Equal, false, nothing, "Envelopes")
+                        where = New JoinCondition("ParametrosExterno_env", Parameters.ParametrosExterno_env, String.Empty, WhereParameter.Operand.None, false, nothing, "Envelopes")
                         Me._clause.AddJoinCondition(where)
 
                     End If     
@@ -1289,7 +1289,7 @@ Public MustInherit Class _Envelopes
 
                     Else
 
-                        where = New JoinCondition("Descricao_env", Parameters.Descricao_env, String.Empty, WhereParameter.Operand.Equal, false, nothing, "Envelopes")
+                        where = New JoinCondition("Descricao_env", Parameters.Descricao_env, String.Empty, WhereParameter.Operand.None, false, nothing, "Envelopes")
                         Me._clause.AddJoinCondition(where)
 
                     End If     
@@ -1307,7 +1307,7 @@ Public MustInherit Class _Envelopes
 
                     Else
 
-                        where = New JoinCondition("UsrCad_env", Parameters.UsrCad_env, String.Empty, WhereParameter.Operand.Equal, false, nothing, "Envelopes")
+                        where = New JoinCondition("UsrCad_env", Parameters.UsrCad_env, String.Empty, WhereParameter.Operand.None, false, nothing, "Envelopes")
                         Me._clause.AddJoinCondition(where)
 
                     End If     
@@ -1325,7 +1325,7 @@ Public MustInherit Class _Envelopes
 
                     Else
 
-                        where = New JoinCondition("DataCad_env", Parameters.DataCad_env, String.Empty, WhereParameter.Operand.Equal, false, nothing, "Envelopes")
+                        where = New JoinCondition("DataCad_env", Parameters.DataCad_env, String.Empty, WhereParameter.Operand.None, false, nothing, "Envelopes")
                         Me._clause.AddJoinCondition(where)
 
                     End If     
@@ -1343,7 +1343,7 @@ Public MustInherit Class _Envelopes
 
                     Else
 
-                        where = New JoinCondition("UsrAlt_env", Parameters.UsrAlt_env, String.Empty, WhereParameter.Operand.Equal, false, nothing, "Envelopes")
+                        where = New JoinCondition("UsrAlt_env", Parameters.UsrAlt_env, String.Empty, WhereParameter.Operand.None, false, nothing, "Envelopes")
                         Me._clause.AddJoinCondition(where)
 
                     End If     
@@ -1361,7 +1361,7 @@ Public MustInherit Class _Envelopes
 
                     Else
 
-                        where = New JoinCondition("DataAlt_env", Parameters.DataAlt_env, String.Empty, WhereParameter.Operand.Equal, false, nothing, "Envelopes")
+                        where = New JoinCondition("DataAlt_env", Parameters.DataAlt_env, String.Empty, WhereParameter.Operand.None, false, nothing, "Envelopes")
                         Me._clause.AddJoinCondition(where)
 
                     End If     
@@ -1379,7 +1379,7 @@ Public MustInherit Class _Envelopes
 
                     Else
 
-                        where = New JoinCondition("Status_env", Parameters.Status_env, String.Empty, WhereParameter.Operand.Equal, false, nothing, "Envelopes")
+                        where = New JoinCondition("Status_env", Parameters.Status_env, String.Empty, WhereParameter.Operand.None, false, nothing, "Envelopes")
                         Me._clause.AddJoinCondition(where)
 
                     End If     
@@ -1407,7 +1407,7 @@ Public MustInherit Class _Envelopes
            _joinparameter.JoinConditions.Clear         
         End Sub
 
-        Public Function AddJoinCondition (ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.Equal) As JoinCondition
+        Public Function AddJoinCondition (ByVal FromJoinClause As JoinClause, ByVal ColumnParameter As UAUADODB.Parameter, Optional ByVal Operand As WhereParameter.Operand = WhereParameter.Operand.None) As JoinCondition
 
           Dim ParameterName as String = Nothing
 
@@ -1420,7 +1420,7 @@ Public MustInherit Class _Envelopes
           If _joinparameter.JoinConditions.ContainsKey(ParameterName)Then
                 JoinConditions = _joinparameter.JoinConditions(ParameterName)
           Else
-                JoinConditions = New JoinCondition(ParameterName, ColumnParameter, String.Empty, WhereParameter.Operand.Equal, false, nothing, nothing)
+                JoinConditions = New JoinCondition(ParameterName, ColumnParameter, String.Empty, WhereParameter.Operand.None, false, nothing, nothing)
                 Me._joinparameter.AddJoinCondition(JoinConditions)
           End If
           Return JoinConditions
