@@ -26,7 +26,7 @@ Partial Public MustInherit Class _PixTransacaoCob
                     If _clause.JoinConditions.ContainsKey("DataCalculo_Ptc") Then
                         where = _clause.JoinConditions("DataCalculo_Ptc")
                     Else
-                        where = New Talledex.UAU.DAL.JoinCondition("DataCalculo_Ptc", _PixTransacaoCob.Parameters.DataCalculo_Ptc, "", WhereParameter.Operand.Equal, False, Nothing, "PixTransacaoCob")
+                        where = New Talledex.UAU.DAL.JoinCondition("DataCalculo_Ptc", _PixTransacaoCob.Parameters.DataCalculo_Ptc, "", WhereParameter.Operand.None, False, Nothing, "PixTransacaoCob")
                         _clause.AddJoinCondition(where)
                     End If
                     Return where
@@ -40,7 +40,7 @@ Partial Public MustInherit Class _PixTransacaoCob
                     If _clause.JoinConditions.ContainsKey("TipoTransacao_Ptc") Then
                         where = _clause.JoinConditions("TipoTransacao_Ptc")
                     Else
-                        where = New Talledex.UAU.DAL.JoinCondition("TipoTransacao_Ptc", _PixTransacaoCob.Parameters.TipoTransacao_Ptc, "", WhereParameter.Operand.Equal, False, Nothing, "PixTransacaoCob")
+                        where = New Talledex.UAU.DAL.JoinCondition("TipoTransacao_Ptc", _PixTransacaoCob.Parameters.TipoTransacao_Ptc, "", WhereParameter.Operand.None, False, Nothing, "PixTransacaoCob")
                         _clause.AddJoinCondition(where)
                     End If
                     Return where
