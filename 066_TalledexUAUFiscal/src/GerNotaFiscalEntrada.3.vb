@@ -301,7 +301,7 @@ Partial Public Class GerNotaFiscalEntrada
                                          Sistema.UAUInfra.ContextoSeguranca.UsuarioUAU.ToUpper(),
                                          empresa,
                                          Nothing,
-                                         GerAnexo.TipoSelecaoComentario.Grupo,
+                                         GerAnexo.TipoSelecaoComentario.Todos,
                                          Nothing)
 
                 Anexo.AtualizarVinculos(GerAnexo.TipoAnexo.Comentario, TituloComentario, CStr(empresa), True)
@@ -370,7 +370,7 @@ Partial Public Class GerNotaFiscalEntrada
                                          Sistema.UAUInfra.ContextoSeguranca.UsuarioUAU.ToUpper(),
                                          empresa,
                                          Nothing,
-                                         GerAnexo.TipoSelecaoComentario.Grupo,
+                                         GerAnexo.TipoSelecaoComentario.Todos,
                                          Nothing)
 
             Anexo.AtualizarVinculos(GerAnexo.TipoAnexo.Comentario, TituloComentario, CStr(empresa), True)
