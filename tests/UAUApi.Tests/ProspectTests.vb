@@ -78,7 +78,10 @@ Public Class ProspectTests
         End Try
     End Sub
 
-    ''' <summary>A prospect's principal address comes back with its own-home flag, a tinyint its query reads through ISNULL.</summary>
+    ''' <summary>
+    ''' A prospect's principal address comes back with its own-home flag, a tinyint its query reads through ISNULL; a
+    ''' work address comes back with its company's code, an int column.
+    ''' </summary>
     <Fact>
     Public Sub ProspectConsultadoTrazEnderecoPrincipal()
         api.Executar("INSERT INTO Prospect (Num_ppt, Nome_ppt, Tipo_ppt, DataCad_ppt, UsrCad_ppt, NumCcm_ppt) VALUES (3002, 'Rui Costa', 0, '2024-05-02', 'ANA', 3001)")
@@ -86,6 +89,11 @@ Public Class ProspectTests
 
         Dim endereco = JObject.Parse(api.Postar("Prospect/ConsultarProspectPorChave", "{""codigoProspect"": 3002}"))("prospectEnderecoPrincipal")
         Assert.Equal("Rua das Flores 1", $"{endereco("logradouro")} {endereco("enderecoProprio")}")
+
+        api.Executar("INSERT INTO Prospect (Num_ppt, Nome_ppt, Tipo_ppt, DataCad_ppt, UsrCad_ppt, NumCcm_ppt) VALUES (47000, 'Ivo Lima', 0, '2024-05-02', 'ANA', 3001)")
+        api.Executar("INSERT INTO ProspectEndereco (NumPpt_pend, Tipo_pend, Endereco_pend, CodEmp_pend, NomeEmp_pend, TipoEndEmp_pend) VALUES (47000, 2, 'Avenida Goias', 12, 'Obras Lima', 1)")
+        Dim comercial = JObject.Parse(api.Postar("Prospect/ConsultarProspectPorChave", "{""codigoProspect"": 47000}"))("prospectEnderecoComercial")
+        Assert.Equal("Avenida Goias 12 Obras Lima", $"{comercial("logradouro")} {comercial("codigoEmpresa")} {comercial("nomeEmpresa")}")
     End Sub
 
     ''' <summary>

@@ -264,7 +264,7 @@ Namespace Prospect
                                                 produtoRetornoEnd.numeroLogradouro = DirectCast(.DefaultView.Fields("NumLogr_pend").Value, Integer)
                                             End If
                                             If (IsDBNull(.DefaultView.Fields("CodEmp_pend").Value) = False) Then
-                                                produtoRetornoEnd.codigoEmpresa = DirectCast(.DefaultView.Fields("CodEmp_pend").Value, Short)
+                                                produtoRetornoEnd.codigoEmpresa = CShort(.DefaultView.Fields("CodEmp_pend").Value)
                                             End If
                                             If (IsDBNull(.DefaultView.Fields("NomeEmp_pend").Value) = False) Then
                                                 produtoRetornoEnd.nomeEmpresa = CStr(.DefaultView.Fields("NomeEmp_pend").Value)
@@ -314,7 +314,7 @@ Namespace Prospect
                                                 produtoRetornoEnd.numeroLogradouro = DirectCast(.DefaultView.Fields("NumLogr_pend").Value, Integer)
                                             End If
                                             If (IsDBNull(.DefaultView.Fields("CodEmp_pend").Value) = False) Then
-                                                produtoRetornoEnd.codigoEmpresa = DirectCast(.DefaultView.Fields("CodEmp_pend").Value, Short)
+                                                produtoRetornoEnd.codigoEmpresa = CShort(.DefaultView.Fields("CodEmp_pend").Value)
                                             End If
                                             If (IsDBNull(.DefaultView.Fields("NomeEmp_pend").Value) = False) Then
                                                 produtoRetornoEnd.nomeEmpresa = CStr(.DefaultView.Fields("NomeEmp_pend").Value)
@@ -361,7 +361,7 @@ Namespace Prospect
                                                 produtoRetornoEnd.numeroLogradouro = DirectCast(.DefaultView.Fields("NumLogr_pend").Value, Integer)
                                             End If
                                             If (IsDBNull(.DefaultView.Fields("CodEmp_pend").Value) = False) Then
-                                                produtoRetornoEnd.codigoEmpresa = DirectCast(.DefaultView.Fields("CodEmp_pend").Value, Short)
+                                                produtoRetornoEnd.codigoEmpresa = CShort(.DefaultView.Fields("CodEmp_pend").Value)
                                             End If
                                             If (IsDBNull(.DefaultView.Fields("NomeEmp_pend").Value) = False) Then
                                                 produtoRetornoEnd.nomeEmpresa = CStr(.DefaultView.Fields("NomeEmp_pend").Value)
