@@ -249,6 +249,30 @@ Public Class QuestionarioTests
         Dim dados = JArray.Parse(api.Postar("Questionario/ImportarDadosFVSQuestionario", JsonConvert.SerializeObject(New With {.identificador = "FVSUNIDADE 29450-S29450-Q2945-29450-1-29450",
             .ds_questionario_json = "[{""Questionario"":[{""NumForm_qtp"":""System.Int16""}]}]"}))).SelectMany(Function(t) CType(t, JObject).Properties()).ToDictionary(Function(p) p.Name, Function(p) p.Value.Skip(1).FirstOrDefault())
         Assert.Equal("AP 101 Bloco 2", $"{dados("UnidadePer")("Identificador_unid")} {dados("ObraBlocoEtapa")("Descr_obe")}")
+
+        ' A unit numbered past the smallint range (NumPer is an int column) is found as well.
+        api.Executar("INSERT INTO FVSUnidade (Empresa_FvsUn, Obra_FvsUn, CodServico_FvsUn, NumContServ_FvsUn, Prod_FvsUn, NumPer_FvsUn, Aprovada_FvsUn) VALUES (29450, 'Q2945', 'S29450', 29450, 29450, 47000, 0)")
+        api.Executar("INSERT INTO UnidadePer (Empresa_unid, Prod_unid, NumPer_unid, Obra_unid, Identificador_unid, NumObe_unid) VALUES (29450, 29450, 47000, 'Q2945', 'AP 4700', 2)")
+        dados = JArray.Parse(api.Postar("Questionario/ImportarDadosFVSQuestionario", JsonConvert.SerializeObject(New With {.identificador = "FVSUNIDADE 29450-S29450-Q2945-29450-47000-29450",
+            .ds_questionario_json = "[{""Questionario"":[{""NumForm_qtp"":""System.Int16""}]}]"}))).SelectMany(Function(t) CType(t, JObject).Properties()).ToDictionary(Function(p) p.Name, Function(p) p.Value.Skip(1).FirstOrDefault())
+        Assert.Equal("AP 4700 Bloco 2", $"{dados("UnidadePer")("Identificador_unid")} {dados("ObraBlocoEtapa")("Descr_obe")}")
+    End Sub
+
+    ''' <summary>
+    ''' ImportarDadosFVSQuestionario for a FVSUNIDADEESTRUTURA identifier adds the structure item of the unit's check, also
+    ''' for a unit numbered past the smallint range (NumPer is an int column).
+    ''' </summary>
+    <Fact>
+    Public Sub DadosDaFvsDaEstruturaDaUnidade()
+        api.Executar("INSERT INTO AnexoChaveVinculo (Constante_acv, Tabela_acv, CampoAnexo_acv, CampoEmpresa_acv, Chave_acv) SELECT 'FVSUNIDADEESTRUTURA', 'FVSUnidadeEstrutura', 'Anexos_FvsUnEst', 'Empresa_FvsUnEst', " &
+            "'NumContServ_FvsUnEst-CodServico_FvsUnEst-Obra_FvsUnEst-Prod_FvsUnEst-NumPer_FvsUnEst-Sequencia_FvsUnEst' WHERE NOT EXISTS (SELECT 1 FROM AnexoChaveVinculo WHERE Constante_acv = 'FVSUNIDADEESTRUTURA')")
+        api.Executar("INSERT INTO FVSUnidade (Empresa_FvsUn, Obra_FvsUn, CodServico_FvsUn, NumContServ_FvsUn, Prod_FvsUn, NumPer_FvsUn, Aprovada_FvsUn) VALUES (29450, 'Q4700', 'S47001', 47001, 47001, 47001, 0)")
+        api.Executar("INSERT INTO FVSUnidadeEstrutura (Empresa_FvsUnEst, Obra_FvsUnEst, CodServico_FvsUnEst, NumContServ_FvsUnEst, Prod_FvsUnEst, NumPer_FvsUnEst, Sequencia_FvsUnEst, Tipo_FvsUnEst, CodItem_FvsUnEst, Aprovada_FvsUnEst) " &
+            "VALUES (29450, 'Q4700', 'S47001', 47001, 47001, 47001, '1', 1, 'IT47001', 0)")
+
+        Dim dados = JArray.Parse(api.Postar("Questionario/ImportarDadosFVSQuestionario", JsonConvert.SerializeObject(New With {.identificador = "FVSUNIDADEESTRUTURA 47001-S47001-Q4700-47001-47001-1-29450",
+            .ds_questionario_json = "[{""Questionario"":[{""NumForm_qtp"":""System.Int16""}]}]"}))).SelectMany(Function(t) CType(t, JObject).Properties()).ToDictionary(Function(p) p.Name, Function(p) p.Value.Skip(1).FirstOrDefault())
+        Assert.Equal("IT47001 47001", $"{dados("FVSUnidadeEstrutura")("CodItem_FvsUnEst")} {dados("FVSUnidadeEstrutura")("NumPer_FvsUnEst")}")
     End Sub
 
     ''' <summary>RetornarDataWebService answers the server's date and time.</summary>

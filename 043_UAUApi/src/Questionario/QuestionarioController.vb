@@ -585,14 +585,14 @@ Namespace Questionario
                                 obra = rstFvs.Fields("Obra_FvsUn").Value.ToString
                                 empresa = Short.Parse(rstFvs.Fields("Empresa_FvsUn").Value.ToString)
                                 produto = Integer.Parse(rstFvs.Fields("Prod_FvsUn").Value.ToString)
-                                numPer = Short.Parse(rstFvs.Fields("NumPer_FvsUn").Value.ToString)
+                                numPer = Integer.Parse(rstFvs.Fields("NumPer_FvsUn").Value.ToString)
                             Case "FVSUNIDADEESTRUTURA"
                                 numContServ = Integer.Parse(rstFvs.Fields("NumContServ_FvsUnEst").Value.ToString)
                                 codServico = rstFvs.Fields("CodServico_FvsUnEst").Value.ToString
                                 obra = rstFvs.Fields("Obra_FvsUnEst").Value.ToString
                                 empresa = Short.Parse(rstFvs.Fields("Empresa_FvsUnEst").Value.ToString)
                                 produto = Integer.Parse(rstFvs.Fields("Prod_FvsUnEst").Value.ToString)
-                                numPer = Short.Parse(rstFvs.Fields("NumPer_FvsUnEst").Value.ToString)
+                                numPer = Integer.Parse(rstFvs.Fields("NumPer_FvsUnEst").Value.ToString)
                                 sequencia = rstFvs.Fields("Sequencia_FvsUnEst").Value.ToString
                         End Select
 
