@@ -1077,11 +1077,15 @@ Public Class ProspectTests
                      todos.Select(Function(l) $"{l("Num_ppa")} {l("Obs_ppa")} {l("Descr_rlc")} {l("Descr_grlc")}"))
     End Sub
 
-    ''' <summary>A CPF (type 0) or CNPJ (type 1) is valid only when its check digits agree, masked or not: a CPF with its last digit changed is not.</summary>
+    ''' <summary>
+    ''' A CPF (type 0) or CNPJ (type 1) is valid only when its check digits agree, masked or not: a CPF with its last digit changed is not.
+    ''' An alphanumeric CNPJ (letters in its first 12 places, each worth its character code less that of "0") is valid with its digits, not with another.
+    ''' </summary>
     <Fact>
     Public Sub CpfECnpjValidosSoComDigitosQueConferem()
         Dim valida = Function(documento As String, tipo As Integer) api.Postar("Prospect/ValidaCPF_CNPJ", "{""cpf_cnpj"":""" & documento & """,""tipo"":" & tipo & "}")
         Assert.Equal({"true", "false", "true"}, {valida("529.982.247-25", 0), valida("52998224724", 0), valida("11222333000181", 1)})
+        Assert.Equal({"true", "false"}, {valida("12.ABC.345/01DE-35", 1), valida("12ABC34501DE34", 1)})
     End Sub
 
     ''' <summary>

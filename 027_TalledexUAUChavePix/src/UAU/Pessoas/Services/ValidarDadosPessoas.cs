@@ -23,12 +23,13 @@ namespace UAU.Pessoas.Services
         }
 
         /// <summary>
-        /// Verdadeiro quando o CNPJ tem 14 dígitos, não é uma repetição de um só dígito e os dois
-        /// dígitos verificadores conferem.
+        /// Verdadeiro quando o CNPJ tem 14 caracteres, não é uma repetição de um só caractere e os
+        /// dois dígitos verificadores conferem. O CNPJ alfanumérico tem letras (A a Z) nas 12
+        /// primeiras posições; cada caractere vale seu código menos o do "0" (A vale 17).
         /// </summary>
         public bool ValidarCnpj(string cnpj)
         {
-            var digitos = SomenteDigitos(cnpj);
+            var digitos = SomenteDigitos(cnpj, true);
             if (digitos == null || digitos.Length != 14 || digitos.Distinct().Count() == 1)
                 return false;
 
@@ -36,13 +37,13 @@ namespace UAU.Pessoas.Services
                 && DigitoVerificador(digitos, 13, new[] { 6, 5, 4, 3, 2, 9, 8, 7, 6, 5, 4, 3, 2 }) == digitos[13];
         }
 
-        private static int[] SomenteDigitos(string documento)
+        private static int[] SomenteDigitos(string documento, bool aceitaLetras = false)
         {
             if (string.IsNullOrWhiteSpace(documento))
                 return null;
 
-            var limpo = documento.Trim().Replace(".", "").Replace("-", "").Replace("/", "");
-            if (!limpo.All(char.IsDigit))
+            var limpo = documento.Trim().Replace(".", "").Replace("-", "").Replace("/", "").ToUpperInvariant();
+            if (!limpo.All(c => char.IsDigit(c) || (aceitaLetras && c >= 'A' && c <= 'Z')))
                 return null;
 
             return limpo.Select(c => c - '0').ToArray();
