@@ -400,7 +400,7 @@ Public Class PessoasTests
 
     ''' <summary>
     ''' An import refused for a person's data names that person (name - CPF) in each fault it reports: the CPF whose check
-    ''' digits do not match and the sex outside 0 and 1.
+    ''' digits do not match and the sex outside 0 and 1; the currency longer than its 5 characters is named as the currency.
     ''' </summary>
     <Fact>
     Public Sub ImportacaoRecusadaIdentificaAPessoa()
@@ -408,7 +408,7 @@ Public Class PessoasTests
         api.Permitir("GECLI")
         Dim xml = "<PessoaXSD><Pessoa><Descricao>Pessoa 10900</Descricao><FisJur>0</FisJur><CpfCnpj><Cpf>10900109001</Cpf></CpfCnpj>" &
             "<Endereco>Rua 10900</Endereco><Numero>10</Numero><Setor>Centro</Setor><Uf>GO</Uf><Cidade>Goiania</Cidade><HabilitaRiscoSacado>0</HabilitaRiscoSacado>" &
-            "<Codigo>0</Codigo><Telefones/><PessoaJuridica/><PessoaFisica><Sexo>9</Sexo><Valor>0</Valor></PessoaFisica></Pessoa></PessoaXSD>"
+            "<Codigo>0</Codigo><Telefones/><PessoaJuridica/><PessoaFisica><Sexo>9</Sexo><Moeda>M10900</Moeda><Valor>0</Valor></PessoaFisica></Pessoa></PessoaXSD>"
         Dim resposta = api.Cliente.PostAsync("api/v1/Pessoas/ImportarDadosPessoasParaUau",
             New StringContent(JsonConvert.SerializeObject(New With {.xml = xml}), Text.Encoding.UTF8, "application/json")).Result
         Dim texto = resposta.Content.ReadAsStringAsync().Result
@@ -416,6 +416,7 @@ Public Class PessoasTests
         Assert.Equal(Net.HttpStatusCode.BadRequest, resposta.StatusCode)
         Assert.Contains("Identificação do Registro: Pessoa 10900 - 10900109001O número do", texto)
         Assert.Contains("Identificação do Registro: Pessoa 10900 - 10900109001(''Sexo''", texto)
+        Assert.Contains("Identificação do Registro: Pessoa 10900 - 10900109001(''Moeda'' verifique se  o valor ''M10900''", texto)
         Assert.Equal(0, CInt(api.Executar("SELECT COUNT(*) FROM Pessoas WHERE Cpf_pes = '10900109001'")))
     End Sub
 

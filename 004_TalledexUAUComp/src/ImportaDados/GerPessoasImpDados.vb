@@ -2426,9 +2426,9 @@ Public Class GerPessoasImpDados
             'UF
             Lista.AdicionarCampo(New Campo("UF Doc", "UF_Doc", pes.PessoaDocCI.UF_Doc))
             'Moeda_pf
-            Lista.AdicionarCampo(New Campo("União estável", "Moeda_SalF", pes.PesFis.Moeda_pf))
+            Lista.AdicionarCampo(New Campo("Moeda", "Moeda_SalF", pes.PesFis.Moeda_pf))
             'Valor_pf
-            Lista.AdicionarCampo(New Campo("UF Doc", "Renda_SalF", pes.PesFis.Valor_pf))
+            Lista.AdicionarCampo(New Campo("Valor", "Renda_SalF", pes.PesFis.Valor_pf))
 
             Return Lista
 
