@@ -1755,9 +1755,9 @@ Public Class GerUsuarios
                     Return objRetorno
                 End If
 
-                ' Case-sensitive comparison with "ROOT", the same literal the queries use to
-                ' exclude that account.
-                If usr.UsrInfo.Login_usr = "ROOT" And usr.MarcouInativarUsuario Then
+                ' Compared in upper case, as the UPDATE finds the ROOT row whatever the login's
+                ' case.
+                If UCase(usr.UsrInfo.Login_usr) = "ROOT" And usr.MarcouInativarUsuario Then
                     objRetorno.Sucesso = False
                     objRetorno.AddMensagem("O usuário ROOT não pode ser inativado!")
                     Return objRetorno

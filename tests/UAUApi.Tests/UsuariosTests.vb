@@ -346,7 +346,7 @@ Public Class UsuariosTests
 
     ''' <summary>
     ''' GravarUsuario refuses a new user with no e-mail or an invalid one, a change of a login no user has, making ROOT
-    ''' inactive, and clearing a stored e-mail; none of them is written.
+    ''' inactive (its login in any case), and clearing a stored e-mail; none of them is written.
     ''' </summary>
     <Fact>
     Public Sub UsuarioRecusadoPorEmailLoginOuRoot()
@@ -360,6 +360,8 @@ Public Class UsuariosTests
         Assert.Contains("Email inválido.", gravar(0, "U31841", "sem-arroba", ""))
         Assert.Contains("O login do usuáro não pode ser alterado.", gravar(1, "U31849", "u31849@exemplo.com.br", ""))
         Assert.Contains("O usuário ROOT não pode ser inativado!", gravar(1, "ROOT", "root@exemplo.com.br", """MarcouInativarUsuario"":true,"))
+        Assert.Contains("O usuário ROOT não pode ser inativado!", gravar(1, "root", "root@exemplo.com.br", """MarcouInativarUsuario"":true,"))
+        Assert.Equal(0, CInt(api.Executar("SELECT COUNT(*) FROM Usuarios WHERE Login_usr = 'ROOT' AND Nome_usr = 'Outro'")))
         Assert.Contains("O e-mail do usuário não pode ser apagado!", gravar(1, "U31840", "", """EmailOriginal"":""ana31840@exemplo.com.br"","))
         Assert.Equal("Ana 31840 ana31840@exemplo.com.br", CStr(api.Executar("SELECT Nome_usr + ' ' + Email_usr FROM Usuarios WHERE Login_usr IN ('U31840', 'U31841', 'U31849')")))
     End Sub
