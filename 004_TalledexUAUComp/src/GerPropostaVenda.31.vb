@@ -191,15 +191,15 @@ Partial Public Class GerPropostaVenda
 
             ' Each selected key must have four dash-separated parts, with the first three
             ' numeric. A non-numeric part throws FormatException and fewer parts throw
-            ' IndexOutOfRangeException. The match on tipoParcela here is case-sensitive,
-            ' unlike the received-installment check above.
+            ' IndexOutOfRangeException. tipoParcela is matched in any case of letters, as in
+            ' the received-installment check above.
             Dim list = New HashSet(Of (numeroParcela As Integer, numeroParcelaGeral As Integer, numeroEndosso As Integer, tipoParcela As String))(
                 listPropParcSel.Select(Function(listPropSelItens)
                                            Dim aux = listPropSelItens.Split("-")
-                                           Return (Integer.Parse(aux(0)), Integer.Parse(aux(1)), Integer.Parse(aux(2)), aux(3).ToString())
+                                           Return (Integer.Parse(aux(0)), Integer.Parse(aux(1)), Integer.Parse(aux(2)), aux(3).ToUpper())
                                        End Function))
 
-            somaParcelasSelecionadas = oPropParcInfo.Where(Function(parc) list.Contains((parc.NumProp_ppar, parc.NumParc_ppar, parc.NumParcGer_ppar, parc.Tipo_ppar))).Sum(Function(p) p.Valor_ppar)
+            somaParcelasSelecionadas = oPropParcInfo.Where(Function(parc) list.Contains((parc.NumProp_ppar, parc.NumParc_ppar, parc.NumParcGer_ppar, parc.Tipo_ppar.ToUpper))).Sum(Function(p) p.Valor_ppar)
 
             'testa a diferença entre parcelas geradas e parcelas recebidas para verificar se o valor abate em centavos
             If Decimal.Parse(listPropParcGeradas.Sum(Function(pg) pg.valorParcela).ToString("F6")) <> Decimal.Parse(somaParcelasSelecionadas.ToString("F6")) Then
