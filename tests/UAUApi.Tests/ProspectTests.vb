@@ -825,6 +825,28 @@ Public Class ProspectTests
         Assert.Contains("O usuário  não está cadastrado no UAU.", resposta.Content.ReadAsStringAsync().Result)
     End Sub
 
+    ''' <summary>
+    ''' A prospect sent with a document list that holds an empty item (null) beside a document is not saved with its
+    ''' documents dropped and answered as saved: the list's fill fails, as the other parts' fills of the request do.
+    ''' </summary>
+    <Fact>
+    Public Sub ProspectComItemVazioNaListaDeDocumentosNaoEGravadoSemOsDocumentos()
+        api.Permitir("CRPROSPECT")
+        api.Executar("INSERT INTO CanalComunicacao (Num_Ccm, Descr_Ccm, AtInat_Ccm) VALUES (42000, 'Site', 0)")
+        api.Executar("INSERT INTO Prospect (Num_ppt, Nome_ppt, Tipo_ppt, DataCad_ppt, UsrCad_ppt, NumCcm_ppt, CPF_ppt) VALUES (42000, 'Ivo Paz', 0, '2024-05-02', 'ANA', 42000, '42000420028')")
+        Dim resposta = api.Cliente.PostAsync("api/v1/Prospect/GravarProspect", New StringContent(JsonConvert.SerializeObject(New With {
+            .prospect = New With {.numeroProspect = 42000, .nomeProspect = "Ivo Paz Lima", .naturezaJuridica = 0, .cpfCnpj = "42000420028", .canalComunicacao = 42000,
+                .dataCadastro = "2024-05-02", .usuarioCadastro = "ANA"},
+            .prospectTelefones = {New With {.ddd = "62", .telefone = "32224200", .tipoTelefone = 0, .principal = True}},
+            .prospectDoc = New Object() {New With {.numProspect = 42000, .tipoProspect = 1, .registro = "RG-42000", .usuarioAlterou = "ANA"}, Nothing}}),
+            Text.Encoding.UTF8, "application/json")).Result
+        Dim texto = resposta.Content.ReadAsStringAsync().Result
+
+        Assert.True(resposta.StatusCode <> Net.HttpStatusCode.OK, "answered as saved: " & texto)
+        Assert.Equal("Ivo Paz", CStr(api.Executar("SELECT Nome_ppt FROM Prospect WHERE Num_ppt = 42000")))
+        Assert.Equal(0, CInt(api.Executar("SELECT COUNT(*) FROM ProspectDoc WHERE NumPpt_ppd = 42000")))
+    End Sub
+
     ''' <summary>A phone held by the prospect's own person, named in the request, is not taken for another prospect's (Nenhum, 0).</summary>
     <Fact>
     Public Sub TelefoneDaPropriaPessoaDoProspectNaoEDeOutroProspect()

@@ -349,7 +349,7 @@ Partial Public Class ProspectController
             Next
             Return listaProspectDocRet
         Catch ex As Exception
-
+            Throw
         End Try
     End Function
 
