@@ -532,6 +532,35 @@ Public Class OrcamentoTests
     End Sub
 
     ''' <summary>
+    ''' A service put in a budget a second time, under another item, after its composition's input was written again in other
+    ''' letters than the budget holds it (i47000 for I47000), finds its inputs already in the budget, as the database matches the
+    ''' code whatever its letters: the service goes in under the second item and its inputs are not written twice.
+    ''' </summary>
+    <Fact>
+    Public Sub ServicoRepetidoComOInsumoEmOutrasLetrasNaoRegravaOsInsumos()
+        api.Permitir("OBORCOBR")
+        For Each comando In {
+            "INSERT INTO Empresas (Codigo_emp, Desc_emp) SELECT 32756, 'Empresa 32756' WHERE NOT EXISTS (SELECT 1 FROM Empresas WHERE Codigo_emp = 32756)",
+            "INSERT INTO Obras (Empresa_obr, Cod_obr, Descr_obr, Status_obr) VALUES (32756, 'O4700', 'Torre', 0)",
+            "INSERT INTO Orcamento (Empresa_orc, Obra_orc, Cod_orc, Desc_orc) VALUES (32756, 'O4700', 47000, 'Torre')",
+            "INSERT INTO Composicoes (Cod_comp, Descr_comp, Unid_comp, Prod_comp, Custo_comp, CivilPes_comp, AtInat_comp) VALUES ('C47000', 'Alvenaria', 'm2', 1, 'D', 0, 0)",
+            "INSERT INTO InsumosGeral (Cod_ins, Descr_ins, Unid_ins, Preco_ins, Tipo_ins, Encargo_ins, AtInat_ins) VALUES ('I47000', 'Tijolo', 'un', 0.5, 3, 0, 0)",
+            "INSERT INTO UnidInsumoGeral (CodIns_UnIns, CodUn_UnIns, Padrao_UnIns) VALUES ('I47000', 'un', 1)",
+            "INSERT INTO CompInsGeral (Comp_cins, Ins_cins, Coef_cins, Tins_cins) VALUES ('C47000', 'I47000', 25, 0)"}
+            api.Executar(comando)
+        Next
+        Dim servico = Function(item As String) JsonConvert.SerializeObject(New With {.ServicosOrcamento = {New With {
+            .empresa = 32756, .obra = "O4700", .numOrcamento = 47000, .item = item, .servico = "C47000", .quantidade = 10, .usuario = "API"}}})
+
+        api.Postar("Orcamento/InserirServicoOrcamento", servico("01"))
+        api.Executar("UPDATE CompInsGeral SET Ins_cins = 'i47000' WHERE Comp_cins = 'C47000'")
+        api.Postar("Orcamento/InserirServicoOrcamento", servico("02"))
+
+        Assert.Equal(2, CInt(api.Executar("SELECT COUNT(*) FROM Planilha WHERE Empresa_pla = 32756 AND Obra_pla = 'O4700' AND Serv_pla = 'C47000'")))
+        Assert.Equal(1, CInt(api.Executar("SELECT COUNT(*) FROM CInsOrca WHERE Empresa_cio = 32756 AND Obra_cio = 'O4700' AND NumOrca_cio = 47000 AND Comp_cio = 'C47000'")))
+    End Sub
+
+    ''' <summary>
     ''' A heavy-construction service (CivilPes 1) put in a budget: the haul distance (DMT) of its input is kept in the
     ''' service's DMT sheet under the budget, the service's item, the composition and the input it belongs to.
     ''' </summary>

@@ -707,7 +707,7 @@ Public Class Orcamento
             'é considerada válida por composição.
 
             listaFilhosJoinCinsOrca = (From a As CInsOrcaInfo In listaCinsOrca Join
-                                      b As GerComposicoes.FilhoComposicao In listaFilhosComposicao On a.Ins_cio Equals b.Ins_cins
+                                      b As GerComposicoes.FilhoComposicao In listaFilhosComposicao On a.Ins_cio.ToUpper Equals b.Ins_cins.ToUpper
                                        Select a).ToList()
 
             'se não encontrar na memória(pode acontecer pois o usuário pode ter acabado de fazer a integração) vai buscar na composição
