@@ -806,8 +806,8 @@ Public Class ProspectTests
 
     ''' <summary>
     ''' A prospect's document with a registry of 20 characters and a nation code of 5, which its columns (ProspectDoc.Registro_ppd, 25;
-    ''' CodNacao_ppd, 5) and the person's document take, passes the request's checks and goes on to the save's, which finds the
-    ''' nation and its UF (refused there for the API's empty login).
+    ''' CodNacao_ppd, 5) and the person's document take, and with an expiry date but no registration date (stored as NULL), passes
+    ''' the request's checks and goes on to the save's, which finds the nation and its UF (refused there for the API's empty login).
     ''' </summary>
     <Fact>
     Public Sub DocumentoDoProspectComRegistroENacaoDaLarguraDasColunasPassaAValidacao()
@@ -820,9 +820,12 @@ Public Class ProspectTests
             .prospect = New With {.numeroProspect = 74000, .nomeProspect = "Eva Reis", .naturezaJuridica = 0, .cpfCnpj = "74000740083", .canalComunicacao = 74000,
                 .dataCadastro = "2024-05-02", .usuarioCadastro = "ANA"},
             .prospectTelefones = {New With {.ddd = "62", .telefone = "32227400", .tipoTelefone = 0, .principal = True}},
-            .prospectDoc = {New With {.numProspect = 74000, .tipoProspect = 1, .registro = "RG-74000-12345678901", .codigoNacao = "NA740", .UF = "Z74", .usuarioAlterou = "ANA"}}}), Text.Encoding.UTF8, "application/json")).Result
+            .prospectDoc = {New With {.numProspect = 74000, .tipoProspect = 1, .registro = "RG-74000-12345678901", .codigoNacao = "NA740", .UF = "Z74", .usuarioAlterou = "ANA",
+                .dataValidade = "2030-12-31"}}}), Text.Encoding.UTF8, "application/json")).Result
+        Dim texto = resposta.Content.ReadAsStringAsync().Result
 
-        Assert.Contains("O usuário  não está cadastrado no UAU.", resposta.Content.ReadAsStringAsync().Result)
+        Assert.DoesNotContain("Nullable object must have a value.", texto)
+        Assert.Contains("O usuário  não está cadastrado no UAU.", texto)
     End Sub
 
     ''' <summary>

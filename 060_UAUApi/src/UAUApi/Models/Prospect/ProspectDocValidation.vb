@@ -35,7 +35,7 @@ Public Class ProspectDocValidation
     End Function
 
     Private Function ApplyValidationVarible() As IRuleBuilderOptions(Of ProspectDoc, ProspectDoc)
-        Return RuleFor(Function(c) c).Must(Function(z) z.dataCadastro <= z.dataValidade).WithMessage("A data de válidade não pode ser menor que a data de cadastro do documento do prospect.")
+        Return RuleFor(Function(c) c).Must(Function(z) If(z.dataCadastro <= z.dataValidade, True)).WithMessage("A data de válidade não pode ser menor que a data de cadastro do documento do prospect.")
     End Function
 End Class
 End Namespace
