@@ -140,6 +140,9 @@ Partial Public Class RotinasCalcParcela
                                             ' Correction is parcel / base index * current index
                                             ' - parcel. Example: 1000 / 200 * 210 - 1000 =
                                             ' 50.00, with a factor of 1.05.
+                                            ' A Double divided by zero gives Infinity, not the DivideByZeroException the
+                                            ' Catch below answers for a zeroed index.
+                                            If dblVlrIdxRjst = 0 Then Throw New DivideByZeroException()
                                             ValorAtualVetor = MetodosGerais.ArredN((dblValorParcelaAux / dblVlrIdxRjst * dblValorIdx) - dblValorParcelaAux, 2)
                                             dblValorIndice = dblValorIdx / dblVlrIdxRjst 'DC Ponto 14
                                             If vetCalculoDetalhado IsNot Nothing Then
