@@ -338,6 +338,9 @@ Partial Public Class RotinasCalcParcela
                                     End If
                                 End If
 
+                                ' A Double divided by zero gives Infinity, not the DivideByZeroException the Catch below
+                                ' answers for a zeroed index.
+                                If dblIdx = 0 Then Throw New DivideByZeroException()
                                 _valorReajustadoSemFormatacao = dblValorParcela / dblIdx * dblValorReaujustCorrecao - dblValorParcela
                                 ' Rounding to 14 places first clears binary noise in the trailing
                                 ' digits, so a value such as 50.004999999999 does not tip the
@@ -525,6 +528,9 @@ Partial Public Class RotinasCalcParcela
                                     End If
                                 End If
 
+                                ' A Double divided by zero gives Infinity, not the DivideByZeroException the Catch below
+                                ' answers for a zeroed index.
+                                If dblIdx = 0 Then Throw New DivideByZeroException()
                                 _valorReajustadoSemFormatacao = dblValorParcela / dblIdx * dblValorReaujustCorrecao - dblValorParcela
                                 dblValorReaujust = ArredN(Math.Round(_valorReajustadoSemFormatacao, 14), 2)
 
