@@ -391,6 +391,9 @@ Public Class GerValIdx
         intMes = MetodosGerais.DateDiff(DateInterval.Month, dtmBaseReaj, (o.Data_vi.AddMonths(intRetroagir)))
         ' This is the variation against the previous entry. For the first entry dblValMulAnt
         ' equals its own value, so the variation is 0. Example: 100 then 102 gives 0.02.
+        ' A Double divided by zero gives Infinity, not the DivideByZeroException the Catch below
+        ' answers for a zeroed index.
+        If dblValMulAnt = 0 Then Throw New DivideByZeroException()
         dblValMul = (o.Valor_vi / dblValMulAnt) - 1
         lgnDias = MetodosGerais.DateDiff(DateInterval.Day, o.Data_vi, o.DataFim_vi) + 1
 
