@@ -88,6 +88,14 @@ Public Class AcompContratosTests
             Dim partes = caso.Split({" "c}, 3)
             Assert.Equal(partes(0), api.Postar("AcompContratos/" & partes(1), partes(2)))
         Next
+
+        ' Item 3 and item 4's structure E4 hold 1 each: 0.9 then 0.1 fill them exactly, as their balance left is 0.1.
+        api.Executar("INSERT INTO ItensContrato (Empresa_itens, Contrato_itens, Item_itens, Serv_itens, Qtde_itens, Preco_itens) VALUES (14001, 14001, 3, 'S14', 1, 50)")
+        api.Executar("INSERT INTO EstruturaContrato (Empresa_est, Contrato_est, Item_est, Sequencia_est, Serv_est, Tipo_est, CodItem_est, Qtde_est) VALUES (14001, 14001, 4, '001', 'S14', 0, 'E4', 1)")
+        Dim fracao = Function(item As Integer, estrutura As String, qtde As String) acomp(14001, item, 0).Replace("""qtde_aec"":0,", """qtde_aec"":" & qtde & ",").
+            Replace("""cod_item_aec"":"""",""sequencia_aec"":""""", If(estrutura = "", """cod_item_aec"":"""",""sequencia_aec"":""""", """cod_item_aec"":""" & estrutura & """,""sequencia_aec"":""001"""))
+        Assert.Equal("0 0 0 0", String.Join(" ", {fracao(3, "", "0.9"), fracao(3, "", "0.1"), fracao(4, "E4", "0.9"), fracao(4, "E4", "0.1")}.Select(Function(corpo) api.Postar("AcompContratos/ExportarDadosPK", corpo))))
+        Assert.Equal(2.0, CDbl(api.Executar("SELECT SUM(Qtde_aec) FROM AcompExecContrato WHERE Empresa_aec = 14001 AND Item_aec IN (3, 4)")), 6)
     End Sub
 
     ''' <summary>A contract's measurements: RetornarMaiorMedicaoAbertaPorContrato answers the highest open one, VerificarSeUltimaMedicaoContrato how many are marked last; VerificarUnicidadeCSFPorAcompContrato tells whether the chosen follow-ups' services carry at most one fiscal service code.</summary>

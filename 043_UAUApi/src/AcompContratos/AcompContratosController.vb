@@ -318,7 +318,7 @@ Public Class AcompContratosController
                 Dim objItemContr As ItensContrato = objGerContr.ConsultarItensPorChave(request.contrato_aec, request.empresa_aec, request.item_aec)
                 If objItemContr.RowCount > 0 Then
                     Dim qtd_ac As Double = objGerAcompExecContr.RetornarQtdeAcompanhada(request.empresa_aec, request.contrato_aec, request.item_aec) - qtde_aec_antiga
-                    If (objItemContr.Qtde_itens - qtd_ac) >= request.qtde_aec Then
+                    If (CDec(objItemContr.Qtde_itens) - CDec(qtd_ac)) >= request.qtde_aec Then
 
                     Else
                         Return Ok(3)
@@ -330,7 +330,7 @@ Public Class AcompContratosController
                 Dim objEstruturaContr As EstruturaContrato = objGerContr.ConsultarEstruturaPorChave(request.contrato_aec, request.empresa_aec, request.item_aec, request.sequencia_aec)
                 If objEstruturaContr.RowCount > 0 Then
                     Dim qtd_ac As Double = objGerAcompExecContr.RetornarQtdeAcompanhada(request.empresa_aec, request.contrato_aec, request.item_aec, request.cod_item_aec, request.sequencia_aec) - qtde_aec_antiga
-                    If (objEstruturaContr.Qtde_est - qtd_ac) >= request.qtde_aec Then
+                    If (CDec(objEstruturaContr.Qtde_est) - CDec(qtd_ac)) >= request.qtde_aec Then
 
                     Else
                         Return Ok(5)
