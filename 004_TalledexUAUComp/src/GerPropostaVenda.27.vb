@@ -481,7 +481,7 @@ Partial Public Class GerPropostaVenda
                 ' 5000, and a last TipoLanc_pcs 1 row of 5000, that row becomes 5000 - (11000 -
                 ' 10000) = 4000. If the proposal has no row with TipoLanc_pcs = 1, Last throws
                 ' and the whole run rolls back.
-                If propostaComissaoValComissao > propostaItensValTotalCalculo Then
+                If Math.Round(propostaComissaoValComissao, 6) > Math.Round(propostaItensValTotalCalculo, 6) Then
                     'Buscar comprador, obterValor
                     'Somar ValComissao_pcs de todos menos do comprador
                     propostaValorTotal = lstPropostaComissao.FindAll(Function(comt) comt.NumProp_pcs = propostaVenda.NumProp_pven AndAlso comt.TipoLanc_pcs = 1).Last.ValComissao_pcs
