@@ -107,7 +107,7 @@ Partial Public Class GerPropostaVenda
             ObjRepPropostaItens.Where.NumProp_pit.Operator = DAL.WhereParameter.Operand.Equal
             ObjRepPropostaItens.Where.NumProp_pit.Value = NumProp_pit
             ObjRepPropostaItens.Query.Load("AND")
-            Return CDbl(ObjRepPropostaItens.DefaultView.Fields("ValComissaoDir_pit").Value)
+            Return MetodosGerais.Dbl(ObjRepPropostaItens.DefaultView.Fields("ValComissaoDir_pit").Value)
         Catch ex As System.Exception
             Throw
         End Try
