@@ -1,4 +1,5 @@
-// Stands in for FluentValidation.WebApi: runs the validator named by [Validator] on each bound model and fills ModelState.
+// Stands in for FluentValidation.WebApi: runs the validator named by [Validator] on each bound model, and on the elements
+// of its lists (at any depth) that the validator holding the list reaches by no child rule, and fills ModelState.
 using System;
 using System.Collections;
 using System.Collections.Concurrent;
@@ -8,6 +9,7 @@ using System.Web.Http;
 using System.Web.Http.Metadata;
 using System.Web.Http.Validation;
 using FluentValidation.Attributes;
+using FluentValidation.Validators;
 
 namespace FluentValidation.WebApi
 {
@@ -23,11 +25,13 @@ namespace FluentValidation.WebApi
 
         public override IEnumerable<ModelValidator> GetValidators(ModelMetadata metadata, IEnumerable<ModelValidatorProvider> validatorProviders)
         {
-            // Properties are left to the validator of the model that holds them.
-            if (metadata.ContainerType != null) yield break;
             var type = metadata.ModelType;
             var elementType = type == typeof(string) ? null : type.GetInterfaces().Concat(new[] { type })
                 .Where(i => i.IsGenericType && i.GetGenericTypeDefinition() == typeof(IEnumerable<>)).Select(i => i.GetGenericArguments()[0]).FirstOrDefault();
+            // Properties are left to the validator of the model that holds them, but for a list whose elements have a
+            // validator that the holder's validator does not run on them by a child rule.
+            if (metadata.ContainerType != null && (ValidatorFor(elementType) == null || ValidatorFor(metadata.ContainerType)?.CreateDescriptor()
+                .GetValidatorsForMember(metadata.PropertyName).OfType<IChildValidatorAdaptor>().Any(c => c.ValidatorType.IsInstanceOfType(ValidatorFor(elementType))) == true)) yield break;
             if (ValidatorFor(type) != null || ValidatorFor(elementType) != null) yield return new FluentValidationModelValidator(validatorProviders);
         }
 
@@ -51,7 +55,8 @@ namespace FluentValidation.WebApi
 
         /// <summary>
         /// Runs on the bound model itself (the request body), or on each element when that is a
-        /// list; the models a model holds are reached by its own validator's child rules.
+        /// list or a list that GetValidators leaves to its elements' validator; the other models a
+        /// model holds are reached by its own validator's child rules.
         /// </summary>
         private sealed class FluentValidationModelValidator : ModelValidator
         {
@@ -62,7 +67,7 @@ namespace FluentValidation.WebApi
             public override IEnumerable<ModelValidationResult> Validate(ModelMetadata metadata, object container)
             {
                 var model = metadata.Model;
-                if (model == null || container != null) return Enumerable.Empty<ModelValidationResult>();
+                if (model == null || container != null && ValidatorFor(model.GetType()) != null) return Enumerable.Empty<ModelValidationResult>();
                 if (ValidatorFor(model.GetType()) != null) return Run(model, "").ToList();
 
                 var results = new List<ModelValidationResult>();

@@ -27,7 +27,7 @@ namespace FluentValidation
         }
     }
 
-    internal class CollectionElementsValidator<T, TElement> : PropertyValidator
+    internal class CollectionElementsValidator<T, TElement> : PropertyValidator, IChildValidatorAdaptor
     {
         private readonly Func<T, IValidator<TElement>> _provider;
 
@@ -35,6 +35,9 @@ namespace FluentValidation
         {
             _provider = provider;
         }
+
+        /// <summary>Tells the rule a child rule, as FluentValidation's own SetValidator does, of a validator of the element type.</summary>
+        public Type ValidatorType => typeof(IValidator<TElement>);
 
         protected override bool IsValid(PropertyValidatorContext context)
         {

@@ -266,7 +266,7 @@ Public Class OrcamentoTests
             "INSERT INTO CompInsGeral (Comp_cins, Ins_cins, Coef_cins, Tins_cins) VALUES ('C28100', 'I28100', 3, 0)"}
             api.Executar(comando)
         Next
-        Dim servico = Function(item As String, codigo As String) New With {.empresa = 28100, .obra = "O2810", .numOrcamento = 1, .item = item, .servico = codigo, .quantidade = 5}
+        Dim servico = Function(item As String, codigo As String) New With {.empresa = 28100, .obra = "O2810", .numOrcamento = 1, .item = item, .servico = codigo, .quantidade = 5, .usuario = "API"}
 
         Dim resposta = api.Cliente.PostAsync("api/v1/Orcamento/InserirServicoOrcamento", New StringContent(JsonConvert.SerializeObject(New With {
             .ServicosOrcamento = {servico("02", "C28100"), servico("1.a", "C28100"), servico("03", "C28199")}}), Text.Encoding.UTF8, "application/json")).Result

@@ -473,6 +473,19 @@ Public Class PessoasTests
         Assert.Equal("32213182 0", CStr(api.Executar("SELECT Fone_tel + ' ' + CAST(Principal_tel AS VARCHAR) FROM PesTel WHERE Pes_tel IN (31820, 31821)")))
     End Sub
 
+    ''' <summary>A phone of the list is checked by its own validator (ManterTelefoneValidator): a 12-digit number is refused and not written.</summary>
+    <Fact>
+    Public Sub TelefoneDaListaComMaisDe11DigitosERecusado()
+        api.Permitir("GETELPES")
+        api.Executar("INSERT INTO Pessoas (Cod_pes, Nome_pes, Tipo_pes) VALUES (40145, 'Otavio Lima', 0)")
+        Dim resposta = api.Cliente.PostAsync("api/v1/Pessoas/ManterTelefone", New StringContent(
+            "{""Numero"":40145,""Telefones"":[{""DDD"":""62"",""Telefone"":""324014500000"",""Tipo"":0,""Principal"":0}]}", Text.Encoding.UTF8, "application/json")).Result
+
+        Assert.Equal(Net.HttpStatusCode.BadRequest, resposta.StatusCode)
+        Assert.Contains("O número do telefone não pode passar de 11 dígitos.", resposta.Content.ReadAsStringAsync().Result)
+        Assert.Equal(0, CInt(api.Executar("SELECT COUNT(*) FROM PesTel WHERE Pes_tel = 40145")))
+    End Sub
+
     ''' <summary>A natural person born in a city the system does not hold in the given state is refused, and nobody is saved.</summary>
     <Fact>
     Public Sub NaturalidadeNaoCadastradaERecusada()
