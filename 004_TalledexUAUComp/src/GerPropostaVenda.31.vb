@@ -208,9 +208,11 @@ Partial Public Class GerPropostaVenda
                 ' example, total 100000, installments 100000, selected 20000 and generated
                 ' 20000.01 give 100000.01, which is more than 100000, so the "menor" message
                 ' is added.
-                If Math.Round(oPropVendaInfo.ValorTot_pven + oPropVendaInfo.Acrescimo_pven - oPropVendaInfo.Desconto_pven, 6) > Math.Round(Convert.ToDouble(somaParcelasRecebidas) + listPropParcGeradas.Sum(Function(pg) pg.valorParcela) - Convert.ToDouble(somaParcelasSelecionadas), 6) Then
+                Dim totalProposta = Math.Round(oPropVendaInfo.ValorTot_pven + oPropVendaInfo.Acrescimo_pven - oPropVendaInfo.Desconto_pven, 6)
+                Dim totalParcelas = Math.Round(Convert.ToDouble(somaParcelasRecebidas) + listPropParcGeradas.Sum(Function(pg) pg.valorParcela) - Convert.ToDouble(somaParcelasSelecionadas), 6)
+                If totalProposta > totalParcelas Then
                     sCorpoMsg.AppendLine("O valor total da proposta considerando acréscimo e desconto informados, está maior que o valor total de parcelas abatendo o valor das parcelas selecionadas!")
-                ElseIf Math.Round(oPropVendaInfo.ValorTot_pven + oPropVendaInfo.Acrescimo_pven - oPropVendaInfo.Desconto_pven, 6) < Math.Round(Convert.ToDouble(somaParcelasRecebidas) + listPropParcGeradas.Sum(Function(pg) pg.valorParcela) - Convert.ToDouble(somaParcelasSelecionadas), 6) Then
+                ElseIf totalProposta < totalParcelas Then
                     sCorpoMsg.AppendLine("O valor total da proposta considerando acréscimo e desconto informados, está menor que o valor total de parcelas abatendo o valor das parcelas selecionadas!")
                 End If
             End If

@@ -28,11 +28,12 @@ namespace FluentValidation.WebApi
             var type = metadata.ModelType;
             var elementType = type == typeof(string) ? null : type.GetInterfaces().Concat(new[] { type })
                 .Where(i => i.IsGenericType && i.GetGenericTypeDefinition() == typeof(IEnumerable<>)).Select(i => i.GetGenericArguments()[0]).FirstOrDefault();
+            var elementValidator = ValidatorFor(elementType);
             // Properties are left to the validator of the model that holds them, but for a list whose elements have a
             // validator that the holder's validator does not run on them by a child rule.
-            if (metadata.ContainerType != null && (ValidatorFor(elementType) == null || ValidatorFor(metadata.ContainerType)?.CreateDescriptor()
-                .GetValidatorsForMember(metadata.PropertyName).OfType<IChildValidatorAdaptor>().Any(c => c.ValidatorType.IsInstanceOfType(ValidatorFor(elementType))) == true)) yield break;
-            if (ValidatorFor(type) != null || ValidatorFor(elementType) != null) yield return new FluentValidationModelValidator(validatorProviders);
+            if (metadata.ContainerType != null && (elementValidator == null || ValidatorFor(metadata.ContainerType)?.CreateDescriptor()
+                .GetValidatorsForMember(metadata.PropertyName).OfType<IChildValidatorAdaptor>().Any(c => c.ValidatorType.IsInstanceOfType(elementValidator)) == true)) yield break;
+            if (ValidatorFor(type) != null || elementValidator != null) yield return new FluentValidationModelValidator(validatorProviders);
         }
 
         private static IValidator ValidatorFor(Type modelType)
