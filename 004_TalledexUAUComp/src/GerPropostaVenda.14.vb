@@ -167,8 +167,8 @@ Partial Public Class GerPropostaVenda
         oGerPersonalizacao = New GerPersonalizacoes
         oGerConfUAU = New GerConfiguracoesUAU
 
-        ' Without an item set there is nothing to validate, and the save is refused.
-        If oPropItens Is Nothing Then
+        ' Without an item set, or with an empty one, there is nothing to validate, and the save is refused.
+        If oPropItens Is Nothing OrElse oPropItens.RowCount = 0 Then
             strValidacao = "Não foi selecionado unidade para a proposta de venda." & vbNewLine &
                                vbNewLine & "Não será possível gravar os dados da proposta atual!"
             Return strValidacao.Trim
