@@ -1365,9 +1365,7 @@ Public Class GerConsultaGeral
 
     Public Function SubstituirParametroConsulta(ByVal strSQL As String, ByVal strParametro As String, ByVal etpTipo As EnumTipoParametro, ByVal strValor As String) As String
         Dim strRetorno As String
-        Dim strDia As String
         Dim strAno As String
-        Dim strMes As String
         Dim dt As Date
         Dim strQuote As String
 
@@ -1376,11 +1374,7 @@ Public Class GerConsultaGeral
         Select Case etpTipo
             Case EnumTipoParametro.enumTipoParamData
                 If IsDate(strValor) Then
-                    strDia = Mid(strValor, 1, InStr(strValor, "/") - 1)
-                    strValor = Mid(strValor, InStr(strValor, "/") + 1)
-
-                    strMes = Mid(strValor, 1, InStr(strValor, "/") - 1)
-                    dt = DateSerial(Mid(strValor, InStr(strValor, "/") + 1), strMes, strDia)
+                    dt = CDate(strValor)
 
                     strRetorno = Replace(strSQL, strParametro, strQuote & Format(dt, "MM/dd/yyyy") & strQuote)
                 ElseIf strValor = "'DATA'" Then

@@ -113,6 +113,23 @@ Public Class RotinasGeraisTests
         Assert.Equal({"codigo Código 20100 3 - Numerico"}, parametros.Select(Function(p) $"{p("Parametro")} {p("Descricao")} {p("Tipo")}"))
     End Sub
 
+    ''' <summary>
+    ''' A general query with a date parameter is saved when the parameter's value is a date written year first (2024-03-15),
+    ''' as it is when written day first (15/03/2024).
+    ''' </summary>
+    <Fact>
+    Public Sub ConsultaGeralComParametroDeDataEscritaComAnoPrimeiro()
+        api.Permitir("GECONSGER")
+        For Each valor In {"15/03/2024", "2024-03-15"}
+            Dim resposta = api.Cliente.PostAsync("api/v1/RotinasGerais/InserirConsultaGeral", New StringContent("{""ClausulaSql"":""SELECT Nome_pes FROM Pessoas WHERE Dtcad_pes >= <data>""," &
+                $"""Descricao"":""Pessoas 44000 {valor}"",""CodigoPasta"":""01"",""Status"":0,""Parametros"":[{{""Parametro"":""data"",""Descricao"":""Data"",""Tipo"":2,""Origem"":0," &
+                $"""Restrito"":0,""MultiSelecao"":0,""Valor"":""{valor}""}}]}}", Text.Encoding.UTF8, "application/json")).Result
+
+            Assert.True(resposta.IsSuccessStatusCode, valor & ": " & resposta.Content.ReadAsStringAsync().Result)
+            Assert.Equal(1, CInt(api.Executar($"SELECT COUNT(*) FROM ConsultaGeral WHERE Descr_cgr = 'Pessoas 44000 {valor}'")))
+        Next
+    End Sub
+
     ''' <summary>A saved general query is not run without its parameter's value, nor with a value that carries a command (which is not run).</summary>
     <Fact>
     Public Sub ConsultaGeralRecusaParametroFaltanteOuComComando()
