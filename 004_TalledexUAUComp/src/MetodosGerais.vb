@@ -1438,10 +1438,10 @@ Public Class MetodosGerais
                     Exit Function
                 End If
 
-                ' Str puts a space before non-negative numbers, so Right(..., 1) and
-                ' Left(Right(..., 2), 1) are the units and tens digits of the sum; hundreds are
-                ' ignored. A sum of 145 gives 5 + 4 = 9.
-                SomaDig = CInt(Right(Str(SomaDig), 1)) + CInt(Left(Right(Str(SomaDig), 2), 1))
+                ' Right(..., 1) and Left(Right(..., 2), 1) are the units and tens digits of the sum,
+                ' the tens read from the sum written with at least two digits (a sum of 7 has tens
+                ' 0); hundreds are ignored. A sum of 145 gives 5 + 4 = 9.
+                SomaDig = CInt(Right(Str(SomaDig), 1)) + CInt(Left(Right(Format(SomaDig, "00"), 2), 1))
                 Dig = CInt(Right(strCEI, 1))
                 ' The check digit is 10 minus the units digit of that reduced sum, and 10 becomes
                 ' 0. A reduced sum of 9 expects 1; a reduced sum of 20 expects 0.

@@ -497,6 +497,24 @@ Public Class PessoasTests
         Assert.Equal(0, CInt(api.Executar("SELECT COUNT(*) FROM Pessoas WHERE Nome_pes = 'Iara 45003'")))
     End Sub
 
+    ''' <summary>
+    ''' A natural person's CEI is checked by its digit: one whose weighted sum has a single digit (100000000003: 1 x 7, so the
+    ''' digit is 10 - 7) is saved with it, and the same CEI with another digit is refused as invalid.
+    ''' </summary>
+    <Fact>
+    Public Sub CeiComSomaDeUmDigitoEValidadoPeloDigito()
+        api.Executar("INSERT INTO Usuarios (Login_usr, Nome_usr) VALUES ('U44001', 'Cadastro 44001')")
+        api.Executar("INSERT INTO Pessoas (Cod_pes, Nome_pes) VALUES (44000, 'Base 44000')")
+
+        Dim texto = GravarPessoaFisica("Caio 44001", "44000001760", "U44001", """estciv_pf"":0", extraPes:="""cei_pes"":""100000000003"",")
+        Assert.True(JObject.Parse(texto).Value(Of Boolean)("Sucesso"), texto)
+        Assert.Equal("100000000003", api.Executar("SELECT CEI_Pes FROM Pessoas WHERE Nome_pes = 'Caio 44001'"))
+
+        texto = GravarPessoaFisica("Caio 44002", "44000002570", "U44001", """estciv_pf"":0", extraPes:="""cei_pes"":""100000000004"",")
+        Assert.Contains("O CEI informado é inválido.", texto)
+        Assert.Equal(0, CInt(api.Executar("SELECT COUNT(*) FROM Pessoas WHERE Nome_pes = 'Caio 44002'")))
+    End Sub
+
     ''' <summary>A person sent to be changed under a code no person has is refused as not existing, and nobody is saved.</summary>
     <Fact>
     Public Sub PessoaAlteradaComCodigoInexistenteERecusada()
