@@ -743,7 +743,7 @@ Imports Talledex.UAU.Repositorio
             strSql.Append(" AND Obra_InsO = '" & Replace(obra, "'", "''") & "'")
             strSql.Append(" AND CodOrc_InsO = " & orcamento)
             strSql.Append(" AND CodIns_InsO = Ins_cins ")
-            strSql.Append(" WHERE Comp_cins IN ('" & servico & "')")
+            strSql.Append(" WHERE Comp_cins IN ('" & Replace(servico, "'", "''") & "')")
             strSql.Append("   AND civilPes_comp = " & tipoComposicao)
             cp.loadDefaultView(strSql.ToString)
             Return cp

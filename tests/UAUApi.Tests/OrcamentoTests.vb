@@ -76,6 +76,18 @@ Public Class OrcamentoTests
         api.Postar("Orcamento/ExcluirInsumoOrcamento", JsonConvert.SerializeObject(insumo("I6000", 0.8)))
         Assert.Equal("I11063", api.Executar("SELECT MAX(Ins_cio) FROM CInsOrca WHERE Empresa_cio = 6000 AND Comp_cio = 'C6000'"))
         Assert.Equal(1, CInt(api.Executar("SELECT COUNT(*) FROM CInsOrca WHERE Empresa_cio = 6000 AND Comp_cio = 'C6000'")))
+
+        ' A composition whose code holds an apostrophe goes in with its input as the others do.
+        For Each comando In {
+            "INSERT INTO Composicoes (Cod_comp, Descr_comp, Unid_comp, Prod_comp, Custo_comp, CivilPes_comp, AtInat_comp) VALUES ('C''82000', 'Reboco', 'm2', 1, 'D', 0, 0)",
+            "INSERT INTO InsumosGeral (Cod_ins, Descr_ins, Unid_ins, Preco_ins, Tipo_ins, Encargo_ins, AtInat_ins) VALUES ('I82000', 'Cal', 'kg', 0.4, 3, 0, 0)",
+            "INSERT INTO UnidInsumoGeral (CodIns_UnIns, CodUn_UnIns, Padrao_UnIns) VALUES ('I82000', 'kg', 1)",
+            "INSERT INTO CompInsGeral (Comp_cins, Ins_cins, Coef_cins, Tins_cins) VALUES ('C''82000', 'I82000', 2, 0)"}
+            api.Executar(comando)
+        Next
+        api.Postar("Orcamento/InserirServicoOrcamento", JsonConvert.SerializeObject(New With {.ServicosOrcamento = {New With {
+            .empresa = 6000, .obra = "O6000", .numOrcamento = 6000, .item = "02", .servico = "C'82000", .quantidade = 4, .usuario = "API"}}}))
+        Assert.Equal("I82000", api.Executar("SELECT Ins_cio FROM CInsOrca WHERE Empresa_cio = 6000 AND Comp_cio = 'C''82000'"))
     End Sub
 
     ''' <summary>
