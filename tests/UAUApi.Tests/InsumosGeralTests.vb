@@ -76,6 +76,12 @@ Public Class InsumosGeralTests
         Assert.Contains("O código 'I28499' não existe no cadastro de insumos.", texto)
         Assert.Equal(31.2346, CDbl(api.Executar("SELECT CAST(Preco_ins AS FLOAT) FROM InsumosGeral WHERE Cod_ins = 'I28400'")))
         Assert.Equal(0, CInt(api.Executar("SELECT COUNT(*) FROM InsumosGeral WHERE Cod_ins = 'I28499'")))
+
+        ' A code sent with an apostrophe is named as the others are, and the valid supply beside it is still saved.
+        resposta = api.Cliente.PostAsync("api/v1/InsumosGeral/AtualizarInsumosGeral", New StringContent("{""listaInsumosAtualizar"":[{""codigo"":""I28400"",""preco"":""40""}," &
+            "{""codigo"":""I'82000"",""preco"":""5""}]}", Text.Encoding.UTF8, "application/json")).Result
+        Assert.Contains("O código 'I`82000' não existe no cadastro de insumos.", resposta.Content.ReadAsStringAsync().Result)
+        Assert.Equal(40, CDbl(api.Executar("SELECT CAST(Preco_ins AS FLOAT) FROM InsumosGeral WHERE Cod_ins = 'I28400'")))
     End Sub
 
     ''' <summary>
