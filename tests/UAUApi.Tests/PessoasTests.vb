@@ -454,7 +454,7 @@ Public Class PessoasTests
 
     ''' <summary>
     ''' ManterTelefone refuses an unknown person, a person whose data is locked under the LGPD, two principal phones at once,
-    ''' a principal phone already stored, and one phone twice; no phone is written.
+    ''' a principal phone already stored, and one phone twice, also after another phone of the list; no phone is written.
     ''' </summary>
     <Fact>
     Public Sub TelefonesRecusadosPorPessoaBloqueioPrincipalOuRepeticao()
@@ -470,6 +470,8 @@ Public Class PessoasTests
         Assert.Contains("Permitido somente 1 telefone principal.", manter(31820, fone("40013182", 1) & "," & fone("40023182", 1)))
         Assert.Contains("Telefone: 62 32213182, já está cadastrado para o cliente.", manter(31820, fone("32213182", 1)))
         Assert.Contains("Não é possível inserir telefones duplicados!", manter(31820, fone("40013182", 0) & "," & fone("40013182", 0)))
+        Assert.Contains("Não é possível inserir telefones duplicados!", manter(31820, fone("40077300", 0) & "," & fone("40013182", 0) & "," & fone("40013182", 0)))
+        Assert.Equal(0, CInt(api.Executar("SELECT COUNT(*) FROM PesTel WHERE Pes_tel = 31820 AND Fone_tel = '40077300'")))
         Assert.Equal("32213182 0", CStr(api.Executar("SELECT Fone_tel + ' ' + CAST(Principal_tel AS VARCHAR) FROM PesTel WHERE Pes_tel IN (31820, 31821)")))
     End Sub
 

@@ -18,8 +18,8 @@ Namespace Pessoas
         Inherits System.Web.Http.ApiController
 
         ''' <summary>
-        ''' Adds or updates a person's phones. All principal-flag and existing-phone checks run
-        ''' before the write loop. Duplicate and permission checks run per entry while writing.
+        ''' Adds or updates a person's phones. All principal-flag, existing-phone and duplicate checks
+        ''' run before the write loop. Permission checks run per entry while writing.
         ''' </summary>
         <Route("ManterTelefone")>
         <Integracao>
@@ -102,6 +102,23 @@ Namespace Pessoas
                     telefones.MoveNext()
                 End While
 
+                ' Each entry matches itself, so a count above 1 means the same DDD plus number
+                ' appears more than once in the request. For example, entries 11/91234, 11/91234
+                ' and 21/95555 give a count of 2 for 11/91234, and the request is rejected before
+                ' any phone is written.
+                For Each tel In request.Telefones
+                    Dim telAddCount As Integer = 0
+                    For Each telCounter In request.Telefones
+                        If telCounter.DDD = tel.DDD And telCounter.Telefone = tel.Telefone Then
+                            telAddCount += 1
+                        End If
+                    Next
+
+                    If telAddCount > 1 Then
+                        Return ResponseHandler.BadRequest("Não é possível inserir telefones duplicados! Verifique os ddd+telefone inseridos e tente novamente.")
+                    End If
+                Next
+
                 ' Both permissions are read once. Which one is needed depends on whether each
                 ' submitted phone already exists.
                 Dim permissaoAlterar As Boolean = perm.PossuiPermissao(nomeUsuario, "GETELPES", Comp.EnumPermissaoUAU.Alteracao)
@@ -115,23 +132,6 @@ Namespace Pessoas
                         ' entries handled earlier in the request stay saved.
                         If telUAU.Any(Function(x) x.Ddd_tel = tel.DDD And x.Fone_tel = tel.Telefone) Then
                             If permissaoAlterar Then
-
-                                ' Each entry matches itself, so a count above 1 means the same DDD
-                                ' plus number appears more than once in the request. For example,
-                                ' entries 11/91234, 11/91234 and 21/95555 give a count of 2 for
-                                ' 11/91234, and the request is rejected.
-                                Dim telAddCount As Integer = 0
-                                For Each telCounter In request.Telefones
-                                    If telCounter.DDD = tel.DDD And telCounter.Telefone = tel.Telefone Then
-                                        telAddCount += 1
-                                    End If
-                                Next
-
-                                ' This check runs inside the write loop, so phones earlier in the
-                                ' request may already be altered or inserted when it rejects.
-                                If telAddCount > 1 Then
-                                    Return ResponseHandler.BadRequest("Não é possível inserir telefones duplicados! Verifique os ddd+telefone inseridos e tente novamente.")
-                                End If
 
                                 Dim telAltRepo As New PesTelInfo With {
                                     .Ddd_tel = tel.DDD,
@@ -147,19 +147,6 @@ Namespace Pessoas
                                 Return ResponseHandler.NaoAutorizado("O usuário logado não possui permissão para alteração no programa GETELPES.")
                             End If
                         ElseIf permissaoIncluir Then
-
-                            Dim telAddCount As Integer = 0
-                            For Each telCounter In request.Telefones
-                                If telCounter.DDD = tel.DDD And telCounter.Telefone = tel.Telefone Then
-                                    telAddCount += 1
-                                End If
-                            Next
-
-                            ' Same duplicate rule as in the update branch, applied before the
-                            ' insert.
-                            If telAddCount > 1 Then
-                                Return ResponseHandler.BadRequest("Não é possível inserir telefones duplicados! Verifique os ddd+telefone inseridos e tente novamente.")
-                            End If
 
                             Dim telAddRepo As New PesTelInfo With {
                                 .Ddd_tel = tel.DDD,
