@@ -424,7 +424,8 @@ Public Class PessoasTests
     ''' A bank account is refused with all its faults at once (no check digit, letters in the agency, an unknown bank and
     ''' person), when the person holds it already, and with automatic debit at a bank other than the four that allow it.
     ''' While the default account is in a shared collection no other account is made the default, nor is that one deleted;
-    ''' an account with no check digit, or one the person does not hold, is not deleted either.
+    ''' an account with no check digit, or one the person does not hold, is not deleted either. A new default account of a
+    ''' person whose data is locked under the LGPD is refused, and the default account stays the default.
     ''' </summary>
     <Fact>
     Public Sub ContaBancariaRecusadaPorDadosOuCobrancaCompartilhada()
@@ -450,6 +451,11 @@ Public Class PessoasTests
         Assert.Contains("O Número da Conta - Dac deve estar no seguinte formato", excluir("31600"))
         Assert.Contains("Não foram encontradas informações de banco e conta com os dados informados", excluir("3169-0"))
         Assert.Equal("3160-0 1", CStr(api.Executar("SELECT Conta_pcb + ' ' + CAST(Padrao_pcb AS VARCHAR) FROM PesBanco WHERE Pes_pcb = 31600")))
+        api.Executar("INSERT INTO Pessoas (Cod_pes, Nome_pes, Tipo_pes, BloqueioLgpd_Pes) VALUES (77300, 'Ivo Prado', 0, 1)")
+        api.Executar("INSERT INTO PesBanco (Pes_pcb, Banco_pcb, Agencia_pcb, Conta_pcb, Padrao_pcb, NomeAg_pcb, TipoConta_pcb, DebitoAutomatico_pcb) VALUES (77300, 9931, '0001', '7730-0', 1, 'Centro', 0, 0)")
+        Assert.Contains("Os dados sensíveis estão bloqueados conforme os requisitos da LEI N. 13.709 (LGPD)",
+                        recusa("GravarContaBancaria", "{""codigoPessoa"":77300,""banco"":9931,""agencia"":""0001"",""conta"":""7731-0"",""tipo"":0,""padrao"":true}"))
+        Assert.Equal("7730-0 1", CStr(api.Executar("SELECT Conta_pcb + ' ' + CAST(Padrao_pcb AS VARCHAR) FROM PesBanco WHERE Pes_pcb = 77300")))
     End Sub
 
     ''' <summary>
