@@ -109,16 +109,16 @@ Partial Public Class PropostaController
                 ' a 400 with the result's message.
                 lResultadoExecucao = objPropostaVenda.RenegociarProposta(objPropostaVendaInfo, objPropostaParcEnt, lCodParcSelecionadas, lUsuarioLogado)
 
-                ' The provision is calculated only when the request sends neither the short-term
-                ' nor the long-term value. If either one is sent, the request values go straight
-                ' to AtualizaCurtoLongoPrazo.
-                If (IsNothing(request.valorCurtoPrazo) And IsNothing(request.valorLongoPrazo)) Then
-                    objPropostaVenda.CalculaValorProvisaoProposta(request.NumProposta, objPropostaVendaEnt.DataProposta_pven, request.valorCurtoPrazo, request.valorLongoPrazo)
-                End If
-
-                objPropostaVenda.AtualizaCurtoLongoPrazo(request.NumProposta, request.valorCurtoPrazo, request.valorLongoPrazo)
-
                 If (lResultadoExecucao.Sucesso) Then
+
+                    ' The provision is calculated only when the request sends neither the short-term
+                    ' nor the long-term value. If either one is sent, the request values go straight
+                    ' to AtualizaCurtoLongoPrazo.
+                    If (IsNothing(request.valorCurtoPrazo) And IsNothing(request.valorLongoPrazo)) Then
+                        objPropostaVenda.CalculaValorProvisaoProposta(request.NumProposta, objPropostaVendaEnt.DataProposta_pven, request.valorCurtoPrazo, request.valorLongoPrazo)
+                    End If
+
+                    objPropostaVenda.AtualizaCurtoLongoPrazo(request.NumProposta, request.valorCurtoPrazo, request.valorLongoPrazo)
 
                     ' The term-change comment is written only when a term was sent and it differs
                     ' from the value stored before the renegotiation.
