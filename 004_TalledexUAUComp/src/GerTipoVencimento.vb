@@ -490,7 +490,7 @@ Public Class GerTipoVencimento
             Case 1 'Empresa
                 sFilter = "Emp_Fer = " & iCodEmp
             Case 2 'Obra
-                sFilter = "EmpObra_Fer = '" & iCodEmp & "-" & sCodObra & "'"
+                sFilter = "EmpObra_Fer = '" & iCodEmp & "-" & Replace(sCodObra, "'", "''") & "'"
         End Select
 
         ' The filter is kept on the shared cached recordset and stays for later callers, so it is
