@@ -59,7 +59,8 @@ Partial Public Class AtualizacaoInsumosEmLote
             _gerarTransacaoMaterial = (_configUAU.ConsultarConfigGerais("ConfGeral", "wcontunidprecocompgeral", "-1").Equals("Sim"))
 
             ' This is a deferred LINQ query, so each lookup below enumerates the input list again.
-            Dim _codigosInsumos = listInsumosGeralModelo.Select(Function(i) i.codigo)
+            ' The codes are cleaned as ValidarDadosInsumosGeral cleans them, so these lookups hold the codes it checks.
+            Dim _codigosInsumos = listInsumosGeralModelo.Select(Function(i) MetodosGerais.TrocarCaracteresEspeciais(Replace(i.codigo, " ", "")))
 
             Dim _gerComposicoes As New GerComposicoes
             Dim _gerInsumosGeral As New GerInsumosGeral

@@ -82,6 +82,11 @@ Public Class InsumosGeralTests
             "{""codigo"":""I'82000"",""preco"":""5""}]}", Text.Encoding.UTF8, "application/json")).Result
         Assert.Contains("O código 'I`82000' não existe no cadastro de insumos.", resposta.Content.ReadAsStringAsync().Result)
         Assert.Equal(40, CDbl(api.Executar("SELECT CAST(Preco_ins AS FLOAT) FROM InsumosGeral WHERE Cod_ins = 'I28400'")))
+
+        ' A code sent with a space inside is the stored supply once the space is removed, as the validation removes it.
+        resposta = api.Cliente.PostAsync("api/v1/InsumosGeral/AtualizarInsumosGeral", New StringContent("{""listaInsumosAtualizar"":[{""codigo"":""I28 400"",""preco"":""50""}]}", Text.Encoding.UTF8, "application/json")).Result
+        Assert.DoesNotContain("não existe no cadastro de insumos", resposta.Content.ReadAsStringAsync().Result)
+        Assert.Equal(50, CDbl(api.Executar("SELECT CAST(Preco_ins AS FLOAT) FROM InsumosGeral WHERE Cod_ins = 'I28400'")))
     End Sub
 
     ''' <summary>
