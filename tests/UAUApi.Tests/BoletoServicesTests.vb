@@ -26,6 +26,15 @@ Public Class BoletoServicesTests
         Dim texto = api.Postar("BoletoServices/ObterMensagemDoBoleto",
             "{""seu_numero"":55,""cod_banco"":1,""cod_empresa"":2,""carteira"":""17"",""instrucao"":""Parcela [Nº da Parcela]/[Total de Parcela] da venda [Nº Venda] obra [Obra], valor [Valor da Parcela], vence em [Data de Vencimento]""}")
         Assert.Equal("""PARCELA 3  /12  DA VENDA 10     OBRA OB5  , VALOR 100,50, VENCE EM 10/02/2024""", texto)
+
+        ' A works code holding an apostrophe: the message is still made.
+        api.Executar("INSERT INTO Obras (Empresa_obr, Cod_obr, Descr_obr) VALUES (2, 'O''B6', 'Vila')")
+        api.Executar("INSERT INTO Pessoas (Cod_pes, Nome_pes) VALUES (40160, 'Dora')")
+        api.Executar("INSERT INTO Boleto (SeuNum_Bol, Banco_Bol, ClienteVen_Bol, Empresa_bol) VALUES (40160, 1, 40160, 2)")
+        api.Executar("INSERT INTO RecebAuto (SeuNum_Rea, Banco_Rea, NumParcPrc_Rea, TipoPrc_Rea, NumParcGerPrc_Rea, Empresa_rea, ObraPrc_Rea, NumVendPrc_Rea, ValorPar_Rea) VALUES (40160, 1, 3, 'P', 1, 2, 'O''B6', 40160, 100.5)")
+        api.Executar("INSERT INTO ContasReceber (NumParc_Prc, Tipo_Prc, NumParcGer_Prc, Empresa_prc, Obra_Prc, NumVend_prc, Data_Prc, TotParcGrupo_prc) VALUES (3, 'P', 1, 2, 'O''B6', 40160, '2024-02-10', 12)")
+        Assert.Equal("""VENCE EM 10/02/2024""", api.Postar("BoletoServices/ObterMensagemDoBoleto",
+            "{""seu_numero"":40160,""cod_banco"":1,""cod_empresa"":2,""carteira"":""17"",""instrucao"":""Vence em [Data de Vencimento]""}"))
     End Sub
 
     ''' <summary>A grouped slip's message gives the rent month its two installments share once.</summary>

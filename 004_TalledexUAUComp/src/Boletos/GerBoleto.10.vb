@@ -190,8 +190,8 @@ Partial Public Class GerBoleto
                             ' Builds a SQL-style filter with one term per distinct project and
                             ' sale pair. The exact term text is searched for first, so a pair
                             ' repeated across installments appears only once.
-                            If InStr(.ObraNumeroVenda, "(Obra_Itv = '" & rs("Obra_Prc").Value & "' AND NumVend_Itv = " & rs("NumVend_prc").Value & ")") = 0 Then
-                                .ObraNumeroVenda &= "(Obra_Itv = '" & rs("Obra_Prc").Value & "' AND NumVend_Itv = " & rs("NumVend_prc").Value & ") OR "
+                            If InStr(.ObraNumeroVenda, "(Obra_Itv = '" & Replace(rs("Obra_Prc").Value, "'", "''") & "' AND NumVend_Itv = " & rs("NumVend_prc").Value & ")") = 0 Then
+                                .ObraNumeroVenda &= "(Obra_Itv = '" & Replace(rs("Obra_Prc").Value, "'", "''") & "' AND NumVend_Itv = " & rs("NumVend_prc").Value & ") OR "
                             End If
 
                             Dim mensagemCustasImposto As String = Nothing
