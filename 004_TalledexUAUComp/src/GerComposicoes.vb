@@ -61,7 +61,7 @@ Imports Talledex.UAU.Repositorio
 
     Public Function ConsultarCodigosExistentes(ByVal codigos As IEnumerable(Of String)) As HashSet(Of String)
 
-        Return MetodosGerais.PreCarregarCodigos(codigos.Select(Function(c) Replace(c, "'", "''")), Function(chaves)
+        Return MetodosGerais.PreCarregarCodigos(codigos, Function(chaves)
                                                              Return ConsultarComposicoesPorChaves(chaves).GetDataTable("")
                                                          End Function, "Cod_comp")
 

@@ -155,7 +155,7 @@ Public Class GerInsumosGeral
     End Function
 
     Public Function ConsultarCodigosExistentes(codigos As IEnumerable(Of String)) As HashSet(Of String)
-        Return MetodosGerais.PreCarregarCodigos(codigos.Select(Function(c) Replace(c, "'", "''")),
+        Return MetodosGerais.PreCarregarCodigos(codigos,
             Function(chaves As String) ConsultarInsumosGeralPorChaves("'" & chaves & "'", True).GetDataTable(""),
             "Cod_ins"
         )
