@@ -62,16 +62,17 @@ Namespace Pessoas
                         pesBancoInfo.TipoConta_pcb = request.tipo
                         pesBancoInfo.Padrao_pcb = IIf(request.padrao = True, 1, 0)
 
-                        ' The LGPD lock GravarPessoaBanco refuses is checked before the default
-                        ' account changes, so a refused account leaves the default as it was.
-                        Using auditoriaLgpd As New Comp.LogAuditoriaLgpd
-                            Dim resultadoLgpd As Comp.ResultadoExecucao = auditoriaLgpd.ExisteCriptografiaAtiva(request.codigoPessoa, 0)
-                            If resultadoLgpd.Sucesso Then
-                                Return ResponseHandler.BadRequest(resultadoLgpd.Mensagem)
-                            End If
-                        End Using
 
                         If pesBancoInfo.Padrao_pcb = 1 Then
+                            ' The LGPD lock GravarPessoaBanco refuses is checked before the default
+                            ' account changes, so a refused account leaves the default as it was.
+                            Using auditoriaLgpd As New Comp.LogAuditoriaLgpd
+                                Dim resultadoLgpd As Comp.ResultadoExecucao = auditoriaLgpd.ExisteCriptografiaAtiva(request.codigoPessoa, 0)
+                                If resultadoLgpd.Sucesso Then
+                                    Return ResponseHandler.BadRequest(resultadoLgpd.Mensagem)
+                                End If
+                            End Using
+
                             Dim mensagemRetorno As String = repGerPessoas.AlterarContaPadraoGravacao(request.codigoPessoa, CStr(request.banco), request.agencia, request.conta, usuario)
 
                             If mensagemRetorno <> String.Empty Then
