@@ -80,7 +80,7 @@ Public Class AtendimentoTests
         Assert.Equal("false", api.Postar("Atendimento/AlterarResponsPend", "{""num_pend"":14001,""quem_r"":""antes14"",""qdo_l"":""2026-04-01T09:00:00"",""novo_resp"":""depois14""}"))
     End Sub
 
-    ''' <summary>GerarPendencia writes a pendency for a UAU user, launched today by the API's login, and answers its number; an unknown user gets no pendency.</summary>
+    ''' <summary>GerarPendencia writes a pendency for a UAU user, launched today by the API's login, and answers its number; an unknown user and an inactive one (Status_usr 1) get no pendency.</summary>
     <Fact>
     Public Sub GeraPendenciaParaUmUsuario()
         api.Permitir("GEPENDEN")
@@ -99,6 +99,12 @@ Public Class AtendimentoTests
         Assert.Equal(HttpStatusCode.BadRequest, resposta.StatusCode)
         Assert.Equal("O usuário UAU de destino 'ninguem14' é inválido, inexistente ou está inativo.", resposta.Content.ReadAsStringAsync().Result.Trim())
         Assert.Equal(0L, CLng(api.Executar("SELECT COUNT(*) FROM Pendencia WHERE QuemR_Pen = 'ninguem14'")))
+
+        api.Executar("INSERT INTO Usuarios (Login_usr, Nome_usr, Status_usr, RepresentaGrupo_usr, RepresentaDepartamento_usr) VALUES ('U47002', 'Inativo 47002', 1, 0, 0)")
+        resposta = api.Cliente.PostAsync("api/v1/Atendimento/GerarPendencia", New StringContent(pedido("U47002"), Text.Encoding.UTF8, "application/json")).Result
+        Assert.Equal("O usuário UAU de destino 'U47002' é inválido, inexistente ou está inativo.", resposta.Content.ReadAsStringAsync().Result.Trim())
+        Assert.Equal(HttpStatusCode.BadRequest, resposta.StatusCode)
+        Assert.Equal(0L, CLng(api.Executar("SELECT COUNT(*) FROM Pendencia WHERE QuemR_Pen = 'U47002'")))
     End Sub
 
     ''' <summary>ManterPendencia writes a new pendency (number 0) under the next number of its responsible and launch time (ConsultarPendencia reads it back), and answers false, writing nothing, for one that has a number.</summary>

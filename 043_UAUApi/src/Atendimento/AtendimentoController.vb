@@ -572,7 +572,7 @@ Namespace Atendimento
 
                 UsuarioUau.loadDefaultView(String.Format("SELECT * FROM  Usuarios WHERE Login_usr = '{0}'", request.usuariouau_destino.Replace("'", "''")))
 
-                If UsuarioUau.RowCount = 0 Then
+                If UsuarioUau.RowCount = 0 OrElse UsuarioUau.Status_usr <> 0 Then
                     Resultado.Sucesso = False
                     Resultado.Continua = False
                     Resultado.AddMensagem(String.Format("O usuário UAU de destino '{0}' é inválido, inexistente ou está inativo.", request.usuariouau_destino))
