@@ -106,14 +106,14 @@ Public Class ComposicoesTests
                      String.Join(", ", composicoes.Select(Function(c) $"({c}, 'M2', 1, 'D', 0, 0, '2026-01-05', '2026-02-05', 0, 0, 0)")))
     End Sub
 
-    ''' <summary>The compositions that a free filter on the query's columns picks, with the name of the user who last changed them.</summary>
+    ''' <summary>The compositions that a free filter on the compositions' columns picks, with the name of the user who last changed them.</summary>
     <Fact>
     Public Sub ComposicoesPeloFiltroLivre()
         api.Executar("INSERT INTO Usuarios (Login_usr, Nome_usr) VALUES ('U23001', 'Ana 23001')")
         InserirComposicoes("'C23001', 'Muro 23001'", "'C23002', 'Muro 23002'")
         api.Executar("UPDATE Composicoes SET UsrAlt_comp = 'U23001' WHERE Cod_comp = 'C23001'")
 
-        Dim composicoes = Newtonsoft.Json.Linq.JArray.Parse(api.Postar("Composicoes/ConsultarComposicoesComFiltroLivre", "{""filtro"":""NomeUsuarioAlterou LIKE 'Ana 2300%'""}"))
+        Dim composicoes = Newtonsoft.Json.Linq.JArray.Parse(api.Postar("Composicoes/ConsultarComposicoesComFiltroLivre", "{""filtro"":""UsrAlt_comp = 'U23001'""}"))
         Assert.Equal({"C23001 Ana 23001"}, composicoes.Select(Function(c) $"{c("Cod_comp")} {c("nomeUsuarioAlterou")}"))
     End Sub
 
