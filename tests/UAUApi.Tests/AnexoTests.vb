@@ -76,6 +76,36 @@ Public Class AnexoTests
     End Sub
 
     ''' <summary>
+    ''' With the local attachments' maximum upload size set to 1 MB, a file of exactly 1 MB (1,048,576 bytes) is within the
+    ''' maximum and is written and linked, while one byte more is refused as having exceeded the limit.
+    ''' </summary>
+    <Fact>
+    Public Sub ArquivoDoTamanhoMaximoGravadoEUmByteAMaisRecusado()
+        Dim pasta = api.PastaDeAnexos()
+        api.Executar(VinculoPessoas)
+        api.Executar("INSERT INTO Pessoas (Cod_pes, Nome_pes) VALUES (44500, 'Vera')")
+        api.Executar("INSERT INTO Integracao (Nome_int, Descr_int, DataCad_int, Ativo_int) VALUES ('Local', 'Anexo local 44500', '2024-01-01', 1)")
+        api.Executar("INSERT INTO IntegracaoConfig (NumInt_intc, Configuracao_intc, Valor_intc, Ativo_intc) " &
+            "SELECT Num_int, 'TamanhoMaximoUpload', '1', 1 FROM Integracao WHERE Descr_int = 'Anexo local 44500'")
+        Dim item = Function(nome As String, tamanho As Integer) "{""ConteudoArquivo"":""" & Convert.ToBase64String(New Byte(tamanho - 1) {}) &
+            """,""Identificador"":""PESSOAS 44500"",""NomeArquivo"":""" & nome & """,""Extension"":""txt"",""Origem"":1}"
+        Try
+            Dim resposta = api.Cliente.PostAsync("api/v1/Anexo/AnexarArquivosBase64Request", New StringContent("{""empresa"":1,""usuario"":""ROOT"",""lista_arquivos"":[" &
+                item("max44500", 1048576) & "," & item("mais44500", 1048577) & "]}", Encoding.UTF8, "application/json")).Result
+            Dim motivos = JObject.Parse(resposta.Content.ReadAsStringAsync().Result).Value(Of String)("Descricao")
+
+            Assert.Equal(Net.HttpStatusCode.BadRequest, resposta.StatusCode)
+            Assert.Contains("O tamanho do arquivo excedeu o limite permitido para novos uploads.", motivos)
+            Assert.Equal("/max44500.txt", api.Executar("SELECT Caminho_arq FROM ArquivoVinculado WHERE Identificador_arq = 'PESSOAS 44500'"))
+            Assert.Equal(1048576L, New FileInfo(Path.Combine(pasta, "max44500.txt")).Length)
+            Assert.False(File.Exists(Path.Combine(pasta, "mais44500.txt")))
+        Finally
+            api.Executar("DELETE FROM IntegracaoConfig WHERE NumInt_intc IN (SELECT Num_int FROM Integracao WHERE Descr_int = 'Anexo local 44500')")
+            api.Executar("DELETE FROM Integracao WHERE Descr_int = 'Anexo local 44500'")
+        End Try
+    End Sub
+
+    ''' <summary>
     ''' Deleting the attachments of a key removes its linked files, answers how many were found and deleted, and clears the
     ''' files bit (4) of the record's attachment column, keeping the comment bit.
     ''' </summary>

@@ -1010,8 +1010,8 @@ namespace Talledex.UAU.GestaoArmazenamentos.Anexos
                 }
 
                 // The limit is in bytes here (converted from megabytes). A file whose size equals
-                // the limit is also rejected, because of the <= comparison.
-                if (config.TamanhoMaximoUpload > 0 && arquivo.ConteudoArquivo != null && config.TamanhoMaximoUpload <= arquivo.ConteudoArquivo.Length)
+                // the limit is within it; only a larger one is rejected.
+                if (config.TamanhoMaximoUpload > 0 && arquivo.ConteudoArquivo != null && config.TamanhoMaximoUpload < arquivo.ConteudoArquivo.Length)
                 {
                     msgs.Add("O tamanho do arquivo excedeu o limite permitido para novos uploads. Não será possível adicionar esse arquivo.");
                 }
