@@ -79,15 +79,19 @@ Public Class DiarioEquipamentoTests
         Assert.Equal(2, linhas(0).Count())
     End Sub
 
-    ''' <summary>An entry is valid when complete, and not when it leaves after it arrives.</summary>
+    ''' <summary>
+    ''' An entry is valid when complete, and not when it leaves after it arrives; an arrival reading equal to the departure
+    ''' one is not below it and passes, one below it does not.
+    ''' </summary>
     <Fact>
     Public Sub DiarioValidoSoComSaidaAntesDaChegada()
         api.Permitir("PTAPONTAMENTODIARIO")
-        Dim valido = Function(retorno As String) api.Postar("DiarioEquipamento/ValidarGravacaoDados", "{""usuario_logado"":"""",""inclusao"":true,""info_dados"":{""NumPatEqu_DiaEqu"":18021," &
-            """DataSaida_DiaEqu"":""2024-03-01T08:00:00"",""HorimetroSaida_DiaEqu"":100,""DataRetorno_DiaEqu"":""" & retorno & """,""HorimetroRetorno_DiaEqu"":150," &
+        Dim valido = Function(retorno As String, chegada As Integer) api.Postar("DiarioEquipamento/ValidarGravacaoDados", "{""usuario_logado"":"""",""inclusao"":true,""info_dados"":{""NumPatEqu_DiaEqu"":18021," &
+            """DataSaida_DiaEqu"":""2024-03-01T08:00:00"",""HorimetroSaida_DiaEqu"":100,""DataRetorno_DiaEqu"":""" & retorno & """,""HorimetroRetorno_DiaEqu"":" & chegada & "," &
             """Origem_DiaEqu"":""Patio"",""DescServ_DiaEqu"":""Terraplenagem"",""CodOperador_DiaEqu"":18021,""EmpObrLotacao_DiaEqu"":18021,""CodObrLotacao_DiaEqu"":""DE180""}}")
 
-        Assert.Equal({"true", "false"}, {valido("2024-03-01T17:00:00"), valido("2024-02-29T17:00:00")})
+        Assert.Equal({"true", "false"}, {valido("2024-03-01T17:00:00", 150), valido("2024-02-29T17:00:00", 150)})
+        Assert.Equal({"true", "false"}, {valido("2024-03-01T17:00:00", 100), valido("2024-03-01T17:00:00", 99)})
     End Sub
 
     ''' <summary>A new entry may not leave below the arrival reading of the equipment's last entry (not its first).</summary>
