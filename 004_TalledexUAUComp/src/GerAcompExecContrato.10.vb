@@ -168,9 +168,13 @@ Partial Public Class GerAcompExecContrato
                     End If
                 End If
 
-                ' The planned rows and the measurement-link items are keyed by this record, so
+                ' The planned rows, the budget link (with the quantity it put on the budget's
+                ' service sheet) and the measurement-link items are keyed by this record, so
                 ' they are removed before the record itself.
                 ExcluirAcompExecContratoPlanejadoPorChave(acomp.Empresa_aec, acomp.Contrato_aec, acomp.Cod_aec)
+
+                ExcluirAcompanhamentoOrcamento(acomp.Empresa_aec, acomp.Contrato_aec, acomp.Cod_aec)
+                ExcluirAcomExeOrcamentoPorChave(acomp.Empresa_aec, acomp.Contrato_aec, acomp.Cod_aec)
 
                 gerMed.DeletarItensContratoVinculoAcomp(acomp.Empresa_aec, acomp.Contrato_aec, acomp.Cod_aec)
 

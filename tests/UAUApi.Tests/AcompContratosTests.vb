@@ -429,6 +429,35 @@ Public Class AcompContratosTests
     End Sub
 
     ''' <summary>
+    ''' A follow-up deleted through ExcluirAcompanhamento takes its budget link with it, and the quantity that link put on the
+    ''' budget's monthly service sheet: the budget's services then answer nothing followed up.
+    ''' </summary>
+    <Fact>
+    Public Sub AcompanhamentoExcluidoTiraDoOrcamentoSeuVinculoESuaQuantidade()
+        api.Permitir("OBACCONT")
+        api.Executar("INSERT INTO Empresas (Codigo_emp, Desc_emp) VALUES (18403, 'Empresa 18403')")
+        api.Executar("INSERT INTO Obras (Empresa_obr, Cod_obr, Descr_obr) VALUES (18403, 'AC490', 'Torre 49000')")
+        api.Executar("INSERT INTO Contratos (Empresa_cont, Cod_cont, Obra_cont, DtInicio_cont, DtFim_cont, Situacao_cont, Status_cont) VALUES (18403, 49000, 'AC490', '2024-01-01', '2099-12-31', 0, 1)")
+        api.Executar("INSERT INTO ItensContrato (Empresa_itens, Contrato_itens, Item_itens, Serv_itens, Qtde_itens, Preco_itens) VALUES (18403, 49000, 1, 'S490', 100, 50)")
+        api.Executar("INSERT INTO AcompExecContrato (Empresa_aec, Contrato_aec, Cod_aec, Item_aec, Serv_aec, Qtde_aec, Porc_aec, Status_aec, DtInicio_aec, DtFim_aec, DtCriacao_aec, Usuario_aec, CodGeral_aec) VALUES " &
+            "(18403, 49000, 1, 1, 'S490', 10, 100, 0, '2024-03-01', '2024-03-02', '2024-03-02', 'ROSA', 1)")
+        api.Executar("INSERT INTO AcompExeOrcamento (Empresa_AcOrc, Contrato_AcOrc, CodAcomp_AcOrc, Item_AcOrc, Servico_AcOrc, MesPl_AcOrc, NumOrca_AcOrc, NumPas_AcOrc) VALUES (18403, 49000, 1, 'I490', 'S490', '2024-03-01', 1, 1)")
+        api.Executar("INSERT INTO PlanilhaAcServico (Empresa_pas, Obra_pas, NumOrca_pas, Serv_pas, Item_pas, Periodo_pas, Num_pas, Qtde_pas, DataCad_pas, UsrCad_pas) VALUES (18403, 'AC490', 1, 'S490', 'I490', '2024-03-01', 1, 10, '2024-03-02', 'ROSA')")
+        api.Executar("INSERT INTO Planilha (Empresa_pla, Obra_pla, NumOrca_pla, Serv_pla, Item_pla, Qdade_pla) VALUES (18403, 'AC490', 1, 'S490', 'I490', 100)")
+        Dim servicos = Function() String.Join("|", JArray.Parse(api.Postar("Orcamento/ConsultarServicoOrcamentoPorOrcamento", "{""empresa"":18403,""obra"":""AC490"",""numOrcamento"":1,""tipoItem"":1}")).Skip(1).
+            Select(Function(l) $"{l("Serv_pla")} {CInt(l("QtdeAcomp"))}"))
+        Assert.Equal("S490 10", servicos())
+
+        Dim resposta = JObject.Parse(api.Postar("AcompContratos/ExcluirAcompanhamento", "{""acomp"":{""Cod_aec"":1,""Qtde_aec"":10,""QtdeAcomp_aec"":10,""TipoTotalizacao_aec"":1,""Empresa_aec"":18403,""Contrato_aec"":49000," &
+            """Item_aec"":1,""Serv_aec"":""S490"",""Sequencia_aec"":"""",""CodItem_aec"":"""",""Porc_aec"":100,""DtInicio_aec"":""2024-03-01"",""DtFim_aec"":""2024-03-02"",""Status_aec"":0}," &
+            """codigo_empresa"":18403,""codigo_obra"":""AC490"",""mes_pl"":""2024-03-01""}"))
+
+        Assert.True(resposta.Value(Of Boolean)("AcompValido"), resposta.ToString())
+        Assert.Equal("0 0", api.Executar("SELECT CAST((SELECT COUNT(*) FROM AcompExecContrato WHERE Empresa_aec = 18403) AS VARCHAR) + ' ' + CAST((SELECT COUNT(*) FROM AcompExeOrcamento WHERE Empresa_AcOrc = 18403) AS VARCHAR)"))
+        Assert.Equal("S490 0", servicos())
+    End Sub
+
+    ''' <summary>
     ''' A follow-up named by its keys alone (no follow-up sent) is deleted by the share it has stored: at 100% it stays once its
     ''' planning month is closed, and goes in a month still open.
     ''' </summary>
