@@ -377,6 +377,10 @@ Public Class GerDiarioObra
                     Return oRes
                 End If
 
+                If ConsultarOcorrenciaDiarioObra(Numero).RowCount > 0 Then
+                    ExcluirOcorrenciaDiarioObra(Numero)
+                End If
+
                 Dim ent As New DiarioObra
                 ent.Delete(Numero)
             End If

@@ -113,7 +113,7 @@ Public Class DiarioObraTests
 
     ''' <summary>
     ''' The rights asked for are the diary's user's in OBDIARIOOBRA: one who may only consult and include saves a diary,
-    ''' but has its closing and its deletion refused, and the diary stays open.
+    ''' but has its closing and its deletion refused, and the diary stays open with its occurrences.
     ''' </summary>
     <Fact>
     Public Sub DiarioNaoEFechadoNemExcluidoSemOsDireitosDoUsuario()
@@ -121,6 +121,8 @@ Public Class DiarioObraTests
         api.Executar("INSERT INTO UsrProg (User_up, Prog_up, Atrib_up) VALUES ('U31620', 'OBDIARIOOBRA', 10)")
         api.Postar("DiarioObra/GravarDiarioObra", "{""empresa"":31620,""obra"":""D3162"",""data_diario"":""2024-03-01"",""status_diario"":0,""usuario_cad"":""U31620""}")
         Dim numero = CInt(api.Executar("SELECT Num_dob FROM DiarioObra WHERE Empresa_dob = 31620 AND Obra_dob = 'D3162'"))
+        api.Executar("INSERT INTO OcorrenciasObra (Descricao_ocob) VALUES ('Chuva 77350')")
+        api.Executar($"INSERT INTO OcorrenciaDiarioObra (NumOco_odo, NumDiario_odo, Motivo_odo) SELECT Num_ocob, {numero}, 'Chuva' FROM OcorrenciasObra WHERE Descricao_ocob = 'Chuva 77350'")
 
         Dim recusa = Function(rota As String, campos As String) api.Cliente.PostAsync("api/v1/DiarioObra/" & rota, New StringContent("{""numero"":" & numero & campos & "}", Text.Encoding.UTF8, "application/json")).Result
         ' The diary is taken out at the end: it holds one of the first numbers, which another test of this class writes by hand.
@@ -130,7 +132,9 @@ Public Class DiarioObraTests
                 Assert.Contains("OBDIARIOOBRA", resposta.Content.ReadAsStringAsync().Result)
             Next
             Assert.False(CBool(api.Executar($"SELECT Status_dob FROM DiarioObra WHERE Num_dob = {numero}")))
+            Assert.Equal(1, CInt(api.Executar($"SELECT COUNT(*) FROM OcorrenciaDiarioObra WHERE NumDiario_odo = {numero}")))
         Finally
+            api.Executar($"DELETE FROM OcorrenciaDiarioObra WHERE NumDiario_odo = {numero}")
             api.Executar($"DELETE FROM DiarioObra WHERE Num_dob = {numero}")
         End Try
     End Sub

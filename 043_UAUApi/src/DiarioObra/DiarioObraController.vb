@@ -66,10 +66,6 @@ Namespace DiarioObra
                 Dim diarioObra As New Talledex.UAU.Comp.GerDiarioObra
                 Dim VResultado As New Talledex.UAU.Comp.ResultadoExecucao
 
-                If diarioObra.ConsultarOcorrenciaDiarioObra(request.numero).RowCount > 0 Then
-                    diarioObra.ExcluirOcorrenciaDiarioObra(request.numero)
-                End If
-
                 VResultado = diarioObra.ExcluirDiarioObra(request.numero)
 
                 _result = ResponseHandler.OkResultadoExecusao(VResultado, "")
