@@ -358,7 +358,8 @@ Partial Public Class GerBancoHoras
                 .NomeFuncionario = ""
                 ' The name stays empty when the lookup returns no row.
                 If rsFuncCapacitacao.EOF = False Then .NomeFuncionario = rsFuncCapacitacao.Fields("Nome_pes").Value
-                .MesFolha = dadosFunc.MesFolha
+                ' The payroll month is normalised to the first day of the month.
+                .MesFolha = MetodosGerais.RetornaInicioFimMes(Enumeradores.TipoDataRetorno.InicioMes, CDate(dadosFunc.MesFolha))
                 .HorasLanc = dadosFunc.HorasLanc
                 .MinutosLanc = dadosFunc.MinutosLanc
                 .QuantidadeHoras = dadosFunc.QuantidadeHoras

@@ -28,7 +28,8 @@ Public Class BancoHorasTests
     ''' employee of a union whose hour bank is in force for the company, is stored on the employee's record found by
     ''' company, work and registration: the next sequence, its type, hours and minutes, and the union's bank in force in the
     ''' month (of a bank from January to June and another since July, the first). A rescission of February, never reverted,
-    ''' does not refuse this entry of May.
+    ''' does not refuse this entry of May. A payroll month sent as another day of its month is that month: May's entry is
+    ''' stored on May's first day, and one of April, a closed month, is refused.
     ''' </summary>
     <Fact>
     Public Sub LancamentoDoDiaVinteGravadoNoRegistroDoFuncionario()
@@ -49,6 +50,16 @@ Public Class BancoHorasTests
         Assert.Equal(2.5, CDbl(api.Executar("SELECT Quantidade_CapRhBH FROM CapRHBancoHoras WHERE NumCapRh_CapRhBH = 32401 AND NumSeq_CapRhBH = 2 AND TipoLanc_CapRhBH = 0 " &
             "AND HorasLanc_CapRhBH = 2 AND MinutosLanc_CapRhBH = 30")))
         Assert.Equal(api.Executar("SELECT Num_bhs FROM BancoHoraSindicato WHERE CodSind_bhs = 32402 AND CodBch_bhs = 32403"), api.Executar("SELECT NumBhs_CapRhBH FROM CapRHBancoHoras WHERE NumCapRh_CapRhBH = 32401 AND NumSeq_CapRhBH = 2"))
+
+        Dim lancar = Function(mesFolha As String) api.Cliente.PostAsync("api/v1/BancoHoras/LancarBancoHorasFuncionario", New StringContent(
+            "{""ListaBancoHoras"":[{""Empresa"":32400,""Obra"":""BH324"",""Tipo"":0,""Matricula"":32400,""MesFolha"":""" & mesFolha & """," &
+            """HorasMinutosLanc"":""01:00"",""DataLancamento"":""2024-05-20T08:00:00""}]}", Text.Encoding.UTF8, "application/json")).Result
+        Assert.Equal(HttpStatusCode.OK, lancar("20/05/2024").StatusCode)
+        Assert.Equal("2024-05-01", CStr(api.Executar("SELECT CONVERT(VARCHAR(10), DataFolha_CapRhBH, 120) FROM CapRHBancoHoras WHERE NumCapRh_CapRhBH = 32401 AND NumSeq_CapRhBH = 3")))
+        Dim abril = lancar("15/04/2024")
+        Assert.Equal(HttpStatusCode.BadRequest, abril.StatusCode)
+        Assert.Contains("- O mês folha 04/2024 está fechado.", abril.Content.ReadAsStringAsync().Result)
+        Assert.Equal(3, CInt(api.Executar("SELECT COUNT(*) FROM CapRHBancoHoras WHERE NumCapRh_CapRhBH = 32401")))
     End Sub
 
     ''' <summary>
