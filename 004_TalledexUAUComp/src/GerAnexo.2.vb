@@ -282,6 +282,7 @@ Partial Public Class GerAnexo
         Try
             Do While Len(strComandoSql) <> 0
                 intPos = InStr(1, strComandoSql, ";")
+                If intPos = 0 Then intPos = Len(strComandoSql)
                 strComando = Trim(Mid(strComandoSql, 1, intPos))
                 entSql.ExecuteSql(strComando)
                 strComandoSql = strComandoSql.Remove(0, intPos)

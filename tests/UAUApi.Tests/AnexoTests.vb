@@ -301,12 +301,24 @@ Public Class AnexoTests
         Assert.Equal("/17101/rosto17101.png", api.Executar("SELECT Caminho_arq FROM ArquivoVinculado WHERE Identificador_arq = 'FOTOS17101 17101'"))
     End Sub
 
-    ''' <summary>The SQL commands sent, each ended by a semicolon, are run one after the other.</summary>
+    ''' <summary>
+    ''' The SQL commands sent, each ended by a semicolon, are run one after the other; the last one is run too when no
+    ''' semicolon ends it, as in the script Anexo/AtualizarVinculos answers when it is not to run it.
+    ''' </summary>
     <Fact>
     Public Sub ComandosSqlExecutadosEmOrdem()
         api.Postar("Anexo/ExecutarComandosSql", "{""comando"":""INSERT INTO Pessoas (Cod_pes, Nome_pes) VALUES (18001, 'Gil'); UPDATE Pessoas SET Nome_pes = 'Gilda' WHERE Cod_pes = 18001;""}")
 
         Assert.Equal("Gilda", api.Executar("SELECT Nome_pes FROM Pessoas WHERE Cod_pes = 18001"))
+
+        api.Executar(VinculoComposicoes)
+        api.Executar("INSERT INTO Composicoes (Cod_comp, Descr_comp, Unid_comp, Anexos_comp) VALUES ('C40145', 'Laje 40145', 'M2', 4)")
+        api.Executar("INSERT INTO Comentario (NumDoc_Com, User_Com, DataHora_Com, Tipo_Com, UsrLogin_Com, CodGrupo_Com, Comentario_Com, Excluido_Com) VALUES ('COMPOSICOES C40145', 'ANA', '2024-05-02', 0, '', '', 'Ver', 0)")
+        Dim script = CStr(JToken.Parse(api.Postar("Anexo/AtualizarVinculos", "{""tipo_anexo"":1,""chave"":""COMPOSICOES C40145"",""separarchave_empresa"":false,""pode_executar"":false}")))
+        Assert.False(script.EndsWith(";"), script)
+
+        api.Postar("Anexo/ExecutarComandosSql", New JObject From {{"comando", script}}.ToString())
+        Assert.Equal(5, CInt(api.Executar("SELECT Anexos_comp FROM Composicoes WHERE Cod_comp = 'C40145'")))
     End Sub
 
     ''' <summary>The linked files of a key are listed with their paths, and no other key's.</summary>
