@@ -363,6 +363,7 @@ Partial Public Class GerPessoas
                         vbCrLf + "Origem: API Pessoas",
                         codigoBanco, codigoBanco, agencia, agencia, conta, conta, usuarioLogado)
             objAnexo.InserirComentario(GerAnexo.TipoComentario.Interna, "PESSOAS " & codigoPessoa, comentario, Now(), usuarioLogado.ToUpper, 0, Nothing, GerAnexo.TipoSelecaoComentario.Grupo, Nothing)
+            objAnexo.AtualizarVinculos(GerAnexo.TipoAnexo.Comentario, "PESSOAS " & codigoPessoa, 0, True)
 
             Return retorno
 

@@ -107,6 +107,7 @@ Public Class PessoasTests
     ''' read back show), which can then be deleted by a user with the delete right in GEBCOPES, the program the route's
     ''' siblings on the same accounts check, and none in GECCOR; the delete takes out the bank data of the payment installments
     ''' paid to that account alone: an installment paid to the same account number at another branch keeps its bank data.
+    ''' Each of the three routes leaves a comment on the person and marks it in the person's attachments, as the read shows.
     ''' </summary>
     <Fact>
     Public Sub ContaBancariaEGravadaFeitaPadraoConsultadaEAAntigaExcluida()
@@ -119,16 +120,27 @@ Public Class PessoasTests
         api.Executar("INSERT INTO DadosBancarioParcProc (Empresa_dbp, Obra_dbp, NumProc_dbp, NumParcProc_dbp, CodPessoa_dbp, Banco_dbp, Agencia_dbp, Conta_dbp) VALUES " &
                      "(15511, 'H5511', 15511, 1, 10040, 9910, '0001', '5000-1'), (15511, 'H5511', 15511, 2, 10040, 9910, '0002', '5000-1')")
 
+        api.Executar("INSERT INTO AnexoChaveVinculo (Constante_acv, Tabela_acv, CampoAnexo_acv, CampoEmpresa_acv, Chave_acv) " &
+                     "SELECT 'PESSOAS', 'Pessoas', 'Anexos_pes', '', 'Cod_pes' WHERE NOT EXISTS (SELECT 1 FROM AnexoChaveVinculo WHERE Constante_acv = 'PESSOAS')")
+        ' Each route leaves a comment on the person, which marks the person's attachments (bit 1), cleared before each route.
+        Dim anexos = Function() CStr(JObject.Parse(api.Postar("Pessoas/ConsultarPessoasPorChave", "{""codigo_pessoa"":10040}")).GetValue("anexos_pes", StringComparison.OrdinalIgnoreCase))
+        Dim limparAnexos = Sub() api.Executar("UPDATE Pessoas SET Anexos_pes = 0 WHERE Cod_pes = 10040")
+
         api.Postar("Pessoas/GravarContaBancaria", "{""codigoPessoa"":10040,""banco"":9910,""agencia"":""0002"",""conta"":""6000-2"",""nomeAgencia"":""Norte"",""tipo"":0,""padrao"":false}")
         Assert.Equal("Norte", api.Executar("SELECT NomeAg_pcb FROM PesBanco WHERE Pes_pcb = 10040 AND Banco_pcb = 9910 AND Agencia_pcb = '0002' AND Conta_pcb = '6000-2' AND Padrao_pcb = 0"))
+        Assert.Equal("1", anexos())
+        limparAnexos()
 
         api.Postar("Pessoas/AlterarContaPadrao", "{""CodigoPessoa"":10040,""CodigoBanco"":9910,""Agencia"":""0002"",""Conta"":""6000-2""}")
         Assert.Equal("6000-2", api.Executar("SELECT Conta_pcb FROM PesBanco WHERE Pes_pcb = 10040 AND Padrao_pcb = 1"))
+        Assert.Equal("1", anexos())
+        limparAnexos()
         Assert.Equal({"0001 5000-1 False", "0002 5000-1 False", "0002 6000-2 True"}, JArray.Parse(api.Postar("Pessoas/ConsultarContasBancarias", "{""codigo"":""10040""}")).
             Select(Function(c) $"{c("agencia")} {c("conta")} {c("padrao")}").OrderBy(Function(c) c))
 
         Assert.Contains("Deletado com sucesso!", api.Postar("Pessoas/ExcluirBancoEContaPorChave", "{""codigoPessoa"":10040,""banco"":9910,""agencia"":""0001"",""conta"":""5000-1""}"))
         Assert.Equal(0, CInt(api.Executar("SELECT COUNT(*) FROM PesBanco WHERE Pes_pcb = 10040 AND Agencia_pcb = '0001'")))
+        Assert.Equal("1", anexos())
         Assert.Equal("2 0002", api.Executar("SELECT CAST(NumParcProc_dbp AS VARCHAR) + ' ' + Agencia_dbp FROM DadosBancarioParcProc WHERE CodPessoa_dbp = 10040"))
     End Sub
 

@@ -86,6 +86,7 @@ Namespace Pessoas
                             pesBanco.LoadByPrimaryKey(request.agencia, request.banco, request.conta, request.codigoPessoa)
                             mensagemComentario = repGerPessoas.MontaComentarioPessoa(True, pesBanco.Banco_pcb, pesBanco.Agencia_pcb, pesBanco.Conta_pcb, pesBanco.Padrao_pcb, pesBanco.NomeAg_pcb, pesBanco.TipoConta_pcb)
                             gerAnexo.InserirComentario(Comp.GerAnexo.TipoComentario.Exibe_Html, "PESSOAS " & request.codigoPessoa, mensagemComentario, Now, usuario.ToUpper, 0, Nothing, Comp.GerAnexo.TipoSelecaoComentario.Somente_Este_Item, Nothing)
+                            gerAnexo.AtualizarVinculos(Comp.GerAnexo.TipoAnexo.Comentario, "PESSOAS " & request.codigoPessoa, 0, True)
                         End If
                         If resultadoExecucao.Sucesso = False Then
                             Return ResponseHandler.BadRequest(resultadoExecucao.Mensagem)
@@ -277,6 +278,7 @@ Namespace Pessoas
                     If resultadoExecucao.Sucesso Then
                         mensagemComentario = repGerPessoas.MontaComentarioPessoa(False, pesBanco.Banco_pcb, pesBanco.Agencia_pcb, pesBanco.Conta_pcb, pesBanco.Padrao_pcb, pesBanco.NomeAg_pcb, pesBanco.TipoConta_pcb)
                         gerAnexo.InserirComentario(Comp.GerAnexo.TipoComentario.Exibe_Html, "PESSOAS " & request.codigoPessoa, mensagemComentario, Now, usuario.ToUpper, 0, Nothing, Comp.GerAnexo.TipoSelecaoComentario.Somente_Este_Item, Nothing)
+                        gerAnexo.AtualizarVinculos(Comp.GerAnexo.TipoAnexo.Comentario, "PESSOAS " & request.codigoPessoa, 0, True)
                     End If
                     If resultadoExecucao.Sucesso Then
                         Return Ok("Deletado com sucesso!")
