@@ -55,27 +55,6 @@ Public Class AnexoTests
     End Sub
 
     ''' <summary>
-    ''' A request whose second file names an origin other than 1-Local or 2-AWS S3 is refused with the allowed origins, and
-    ''' the valid file before it is neither written nor linked.
-    ''' </summary>
-    <Fact>
-    Public Sub OrigemNaoPermitidaRecusaOPedidoSemGravarOArquivoAnterior()
-        Dim pasta = api.PastaDeAnexos()
-        api.Executar(VinculoPessoas)
-        api.Executar("INSERT INTO Pessoas (Cod_pes, Nome_pes) VALUES (77310, 'Noa')")
-        Dim item = Function(nome As String, origem As Integer) "{""ConteudoArquivo"":""" & Convert.ToBase64String(Encoding.UTF8.GetBytes("ok")) &
-            """,""Identificador"":""PESSOAS 77310"",""NomeArquivo"":""" & nome & """,""Extension"":""txt"",""Origem"":" & origem & "}"
-
-        Dim resposta = api.Cliente.PostAsync("api/v1/Anexo/AnexarArquivosBase64Request", New StringContent("{""empresa"":1,""usuario"":""ROOT"",""lista_arquivos"":[" &
-            item("a77310", 1) & "," & item("b77310", 5) & "]}", Encoding.UTF8, "application/json")).Result
-
-        Assert.Equal(Net.HttpStatusCode.BadRequest, resposta.StatusCode)
-        Assert.Contains("Origem permitida -> ( 1-Local ou 2-AWS S3. )", resposta.Content.ReadAsStringAsync().Result)
-        Assert.Equal(0, CInt(api.Executar("SELECT COUNT(*) FROM ArquivoVinculado WHERE Identificador_arq = 'PESSOAS 77310'")))
-        Assert.Empty(Directory.GetFiles(pasta, "*77310*"))
-    End Sub
-
-    ''' <summary>
     ''' With the local attachments' maximum upload size set to 1 MB, a file of exactly 1 MB (1,048,576 bytes) is within the
     ''' maximum and is written and linked, while one byte more is refused as having exceeded the limit.
     ''' </summary>

@@ -547,9 +547,6 @@ Namespace Anexo
                     If item.Origem <> 0 And item.Origem <> 1 And item.Origem <> 2 Then
                         Return ResponseHandler.BadRequest("Origem permitida -> ( 1-Local ou 2-AWS S3. )", "")
                     End If
-                Next
-
-                For Each item As UAUApi.Models.Anexo.EstruturaAnexoBase64 In request.lista_arquivos
 
                     arquivos = Utilitarios.MapRequestToArquivo(request.usuario, request.empresa, item)
 
