@@ -241,8 +241,7 @@ Public Class GerDiarioEquipamento
                 End If
 
                 If oRet.Sucesso And (Not infoDados.IsColumnNull("HorimetroRetorno_DiaEqu") AndAlso infoDados.HorimetroRetorno_DiaEqu <> 0) Then
-                    ' Equal readings pass, as equal dates do above: only a departure reading
-                    ' above the arrival one is refused (1500 out and 1500 in passes).
+                    ' Equal readings pass, e.g. 1500 out and 1500 in.
                     If infoDados.HorimetroSaida_DiaEqu > infoDados.HorimetroRetorno_DiaEqu Then
                         oRet.AddMensagem("KM/hodômetro de saída '" & infoDados.HorimetroSaida_DiaEqu.ToString() & "' maior que a KM/hodômetro de chegada '" & infoDados.HorimetroRetorno_DiaEqu.ToString() & "'.")
                         oRet.Sucesso = False
