@@ -156,10 +156,10 @@ Namespace Proposta
                 ' version, which leaves the caller's list order untouched, unlike List.Reverse.
                 ' Exit For stops after that first element.
                 For Each parametro As propostaParametroParcelas In paramParc.AsEnumerable.Reverse
-                    ' The sum covers only plans with tipoValor = 0 and includes the last plan's
-                    ' current value. Example: net total 1000, those plans sum to 990, so the last
+                    ' The sum covers every plan, fixed-value ones too, and includes the last plan's
+                    ' current value. Example: net total 1000, the plans sum to 990, so the last
                     ' plan gains 10. If they sum to 1010, it loses 10.
-                    parametro.valorTotalParcela += totPropostaLiqProp - paramParc.Where(Function(parcelas) parcelas.tipoValor = 0).Select(Function(parcelas) parcelas.valorTotalParcela).Sum()
+                    parametro.valorTotalParcela += totPropostaLiqProp - paramParc.Select(Function(parcelas) parcelas.valorTotalParcela).Sum()
                     Exit For
                 Next
             Catch
