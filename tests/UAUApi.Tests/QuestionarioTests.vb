@@ -137,6 +137,36 @@ Public Class QuestionarioTests
     End Sub
 
     ''' <summary>
+    ''' A questionnaire sent from the app that the questionnaire save answers with an error (a question telling of two answers
+    ''' and carrying one) is answered with that error: the service's check record and its follow-up are not approved.
+    ''' </summary>
+    <Fact>
+    Public Sub QuestionarioDoAppComErroNaoAprovaOServico()
+        For Each comando In {
+            "INSERT INTO Formulario (Num_Form, Descr_Form, AtInat_form, RespObrigat_Form, Anexos_Form) VALUES (20145, 'FVS', 0, 0, 0)",
+            "INSERT INTO PergFormulario (Num_PergForm, NumForm_PergForm, Descr_PergForm, TipoResp_PergForm, TipoObjeto_PergForm, NumColunas_PergForm, Ordem_PergForm) VALUES (1, 20145, 'Prumo', 0, 0, 1, 1)",
+            "INSERT INTO ValoresResp (Num_ValResp, NumForm_ValResp, NumPerg_ValResp, Resp_ValResp, ComObs_ValResp, Ordem_ValResp, ObsObrigatorio_ValResp, Peso_ValResp, Anexos_ValResp) VALUES (1, 20145, 1, 'Ok', 0, 1, 0, 1, 0)",
+            "INSERT INTO RegistroControleServico (Num_ContServ, CodServico_ContServ, Emp_ContServ, Obra_ContServ, Aprovado_ContServ) VALUES (40145, 'S40145', 20145, 'Q4014', 0)",
+            "INSERT INTO AcompExecContrato (Empresa_aec, Contrato_aec, Cod_aec, Serv_aec, Porc_aec, Status_aec) VALUES (20145, 40145, 1, 'S40145', 40, 0)"}
+            api.Executar(comando)
+        Next
+        Dim questionario = New With {.NumForm_Quest = 20145, .Identificador_Quest = "Q40145", .DataAplica_Quest = "2024-05-02", .Novo_Quest = True,
+            .UsuarioAtual = "ANA", .ConstanteChave = "Q40145", .Perguntas_Quest = {New With {.Num_PergForm = 1, .NumForm_PergForm = 20145, .QtdeRespostas_PergForm = 2,
+                .Respostas_PergForm = {New With {.NumPergForm_Resp = 1, .NumForm_Resp = 20145, .IdentQuest_Resp = "Q40145", .NumValResp_Resp = 1,
+                    .ItemRespondido_Resp = True, .UsrCad_Resp = "ANA", .DataCad_Resp = "2024-05-02"}}}}}
+
+        Dim resposta = api.Cliente.PostAsync("api/v1/Questionario/GravarQuestionarioAPP", New StringContent(JsonConvert.SerializeObject(New With {
+            .usuario = "ANA", .empresa = 20145, .obra = "Q4014", .ehnova_resposta = True, .status = 1, .Num_ContServ = 40145, .CodServico_ContServ = "S40145",
+            .Contrato_aec = 40145, .Cod_aec = 1, .questionario = questionario, .possui_estrutura = False, .anotacao = "Conferido"}),
+            Text.Encoding.UTF8, "application/json")).Result
+
+        Assert.True(resposta.StatusCode = Net.HttpStatusCode.InternalServerError, $"{resposta.StatusCode} {resposta.Content.ReadAsStringAsync().Result}")
+        Assert.Equal(0, CInt(api.Executar("SELECT COUNT(*) FROM Questionario WHERE Identificador_Quest = 'Q40145'")))
+        Assert.Equal(0, CInt(api.Executar("SELECT Aprovado_ContServ FROM RegistroControleServico WHERE Num_ContServ = 40145")))
+        Assert.Equal("40 0", api.Executar("SELECT CAST(Porc_aec AS VARCHAR) + ' ' + CAST(Status_aec AS VARCHAR) FROM AcompExecContrato WHERE Empresa_aec = 20145"))
+    End Sub
+
+    ''' <summary>
     ''' The survey forms of a screen, each told answered when a questionnaire of the given identifier is stored for it;
     ''' another screen's form is left out.
     ''' </summary>

@@ -27,7 +27,8 @@ Namespace Questionario
                 requestGravarQuestionario.quest = request.questionario
                 requestGravarQuestionario.ehnova_resposta = request.ehnova_resposta
 
-                GravarQuestionario(requestGravarQuestionario)
+                Dim respostaQuestionario = GravarQuestionario(requestGravarQuestionario)
+                If Not TypeOf respostaQuestionario Is OkResult Then Return respostaQuestionario
 
                 If request.possui_estrutura Then
                     gerFvsUn.AprovarFVSUnidadeEstrutura(GerFVS.NivelFVS.Estrutura, request.empresa, request.obra,
