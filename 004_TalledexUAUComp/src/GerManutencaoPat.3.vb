@@ -430,7 +430,7 @@ Partial Public Class GerManutencaoPat
         Dim IManut As ItensManutInfo
         Dim Manutencao As ItensManut
         Dim ListaAlterados As New List(Of ItensManutInfo)
-        Dim CodigoInsumo As String = String.Empty
+        Dim NumeroItem As Int32
         Dim Transacao As DAL.TransactionMgr
 
         ' This is obtained before the Try so the Catch block can roll it back.
@@ -440,19 +440,16 @@ Partial Public Class GerManutencaoPat
             Manutencao = Me.ConsultarItensManut(NumeroManutencao, NumeroPatrimonio)
             If Manutencao.RowCount > 0 Then
                 Transacao.BeginTransaction()
-                ' Each existing row is matched to the incoming list by trimmed insumo code. A
-                ' match is updated and a row with no match is deleted. Incoming items never
-                ' matched are inserted afterwards.
+                ' Each existing row is matched to the incoming list by its item number, the key
+                ' the update and the delete use. A match is updated and a row with no match is
+                ' deleted. Incoming items never matched are inserted afterwards.
                 For Each DataRow As DataRow In Manutencao.GetDataSet().Tables(0).Rows
-                    CodigoInsumo = DataRow.Item(ItensManut.ColumnNames.CodIns_ItensMnt)
+                    NumeroItem = DataRow.Item(ItensManut.ColumnNames.Num_ItensMnt)
                     If (From c In ItensManutencao
-                        Where c.CodIns_ItensMnt.Trim = CodigoInsumo.Trim).Count > 0 Then
+                        Where c.Num_ItensMnt = NumeroItem).Count > 0 Then
 
-                        ' If two incoming items share an insumo code, only the first is updated
-                        ' here. The other is not in ListaAlterados, so it is inserted later as a
-                        ' new item.
                         IManut = (From c In ItensManutencao
-                                  Where c.CodIns_ItensMnt.Trim = CodigoInsumo.Trim).FirstOrDefault()
+                                  Where c.Num_ItensMnt = NumeroItem).FirstOrDefault()
                         Me.TratarValoresNulos(IManut)
                         Me.AlterarItemManutencao(IManut)
 

@@ -71,8 +71,9 @@ Public Class ManutencaoPatrimonioTests
     End Sub
 
     ''' <summary>
-    ''' Saving a maintenance's items inserts them; saving again updates the ones sent, matched by their own insumo code
-    ''' though not yet quoted (no quoted insumo), and deletes the ones left out.
+    ''' Saving a maintenance's items inserts them; saving again updates the ones sent, matched by their item number
+    ''' (also when not yet quoted: no quoted insumo), and deletes the ones left out: two items saved again as one, item 1
+    ''' now the oil with 7, leave just that item, not the stored oil under number 2 with its old 10.
     ''' </summary>
     <Fact>
     Public Sub ItensDaManutencaoSaoGravadosEDepoisSubstituidos()
@@ -90,6 +91,11 @@ Public Class ManutencaoPatrimonioTests
         gravar(item(1, "I11020", 2))
         Assert.Equal("I11020 2", CStr(api.Executar("SELECT MIN(CodIns_ItensMnt) + ' ' + CAST(CAST(SUM(Qtde_ItensMnt) AS INT) AS VARCHAR) FROM ItensManut WHERE NumPat_ItensMnt = 11020")))
         Assert.Equal(1, CInt(api.Executar("SELECT COUNT(*) FROM ItensManut WHERE NumPat_ItensMnt = 11020")))
+
+        gravar(item(1, "I11020", 2) & "," & item(2, "I11021", 10))
+        gravar(item(1, "I11021", 7))
+        Assert.Equal("1 I11021 7 1", CStr(api.Executar("SELECT CAST(MIN(Num_ItensMnt) AS VARCHAR) + ' ' + MIN(CodIns_ItensMnt) + ' ' + CAST(CAST(SUM(Qtde_ItensMnt) AS INT) AS VARCHAR) + ' ' + " &
+            "CAST(COUNT(*) AS VARCHAR) FROM ItensManut WHERE NumPat_ItensMnt = 11020")))
     End Sub
 
     ''' <summary>A maintenance still 'Criada' (0) with nothing linked is deleted, and its asset leaves maintenance (6 back to 1) when no other maintenance is open; one past it (1) stays, with the reason answered, and keeps its asset in maintenance (6).</summary>
