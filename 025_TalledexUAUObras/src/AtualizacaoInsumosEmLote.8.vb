@@ -282,6 +282,8 @@ Partial Public Class AtualizacaoInsumosEmLote
                     End If
                     If Not pr Then
                         resultado.Mensagem = $"A frequência informada {cod_tv} não está cadastrada no sistema, verifique"
+                    Else
+                        info.frequenciaCompra = cod_tv
                     End If
                 End If
             End If
