@@ -641,6 +641,7 @@ Partial Public Class AtualizacaoInsumosEmLote
                 If info.capacidadeDiariaTrabalho.Trim.Length > 5 Then
                     resultado.Mensagem = $"O valor informado para a capacidade diária de trabalho {info.capacidadeDiariaTrabalho} não é válido, considere o tamanho máximo de 5 caracteres"
                 Else
+                    info.capacidadeDiariaTrabalho = info.capacidadeDiariaTrabalho.Trim
                     If Not IsDate(info.capacidadeDiariaTrabalho) Then
                         resultado.Mensagem = $"O valor informado para a capacidade diária de trabalho {info.capacidadeDiariaTrabalho} não é válido, considere a informação da data e hora no formado HH:MM"
                     End If

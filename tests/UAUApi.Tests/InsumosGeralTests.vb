@@ -43,7 +43,8 @@ Public Class InsumosGeralTests
     ''' <summary>
     ''' Supplies updated in a batch get the description and price sent and the day of the change: the changed rows go through a
     ''' bulk load into a global temporary table, which then updates the supplies. A purchase frequency sent with a space before
-    ''' its code is stored as the code the validation found, as the payment type beside it is.
+    ''' its code is stored as the code the validation found, as the payment type beside it is; a daily working capacity sent with
+    ''' a space before it is stored as the five characters the validation measured.
     ''' </summary>
     <Fact>
     Public Sub InsumosAtualizadosEmLote()
@@ -53,13 +54,14 @@ Public Class InsumosGeralTests
         api.Executar("INSERT INTO TipoVenc (Cod_tv, Descr_tv, AtInat_tv) VALUES ('T472', 'Quinzenal 47002', 0)")
 
         api.Postar("InsumosGeral/AtualizarInsumosGeral", "{""listaInsumosAtualizar"":[{""codigo"":""I23020"",""descricao"":""Tinta acrilica 23020"",""preco"":""12.5"",""frequenciaCompra"":"" T472"",""comoPagar"":"" T472""}," &
-                   "{""codigo"":""I23021"",""descricao"":""Verniz 23021"",""preco"":""21.75""}]}")
+                   "{""codigo"":""I23021"",""descricao"":""Verniz 23021"",""preco"":""21.75"",""capacidadeDiariaTrabalho"":"" 08:30""}]}")
 
         Dim valores = Function(coluna As String) From codigo In {"I23020", "I23021"} Select api.Executar($"SELECT {coluna} FROM InsumosGeral WHERE Cod_ins = '{codigo}'")
         Assert.Equal({"Tinta acrilica 23020", "Verniz 23021"}, valores("Descr_ins").Select(Function(v) CStr(v)))
         Assert.Equal({12.5, 21.75}, valores("CAST(Preco_ins AS FLOAT)").Select(Function(v) CDbl(v)))
         Assert.Equal({Date.Today, Date.Today}, valores("DataAlt_ins").Select(Function(v) CDate(v)))
         Assert.Equal("[T472] [T472]", api.Executar("SELECT '[' + Tcompra_ins + '] [' + Tvenc_ins + ']' FROM InsumosGeral WHERE Cod_ins = 'I23020'"))
+        Assert.Equal("[08:30]", api.Executar("SELECT '[' + CapacTrabEquip_ins + ']' FROM InsumosGeral WHERE Cod_ins = 'I23021'"))
     End Sub
 
     ''' <summary>
