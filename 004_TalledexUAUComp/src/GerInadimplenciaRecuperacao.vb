@@ -282,7 +282,7 @@ Public Class GerInadimplenciaRecuperacao
             strsqlRec.AppendLine("MIN(Parcelas.NumParcGer_Prc) AS NumParcGer_Prc, Parcelas.DiasDeAtraso ")
 
             strsqlRec.AppendLine("FROM ")
-            strsqlRec.AppendLine("     (SELECT Empresa_prc, Obra_Prc, NumVend_prc, NumParc_Prc, Tipo_Prc, NumParcGer_Prc, Data_Prc,")
+            strsqlRec.AppendLine("     (SELECT Empresa_prc, Obra_Prc, NumVend_prc, NumParc_Prc, Tipo_Prc, NumParcGer_Prc, Data_Prc, ROW_NUMBER() OVER (PARTITION BY Empresa_prc, Obra_Prc, NumVend_prc ORDER BY Data_Prc, NumParc_Prc, Tipo_Prc, NumParcGer_Prc) AS Ordem,")
 
             strsqlRec.AppendFormat("   DATEDIFF(DAY, Data_prc, '{0}') AS DiasDeAtraso", Format(Now(), "MM/dd/yyyy"))
             strsqlRec.AppendLine("	    FROM ContasReceber")
@@ -299,7 +299,7 @@ Public Class GerInadimplenciaRecuperacao
             strsqlRec.AppendLine("ON MaioresParcelas.Empresa_prc = Parcelas.Empresa_prc")
             strsqlRec.AppendLine("AND MaioresParcelas.Obra_Prc = Parcelas.Obra_Prc")
             strsqlRec.AppendLine("AND MaioresParcelas.NumVend_prc = Parcelas.NumVend_prc")
-            strsqlRec.AppendLine("AND MaioresParcelas.DiasDeAtraso = Parcelas.DiasDeAtraso")
+            strsqlRec.AppendLine("AND MaioresParcelas.DiasDeAtraso = Parcelas.DiasDeAtraso AND Parcelas.Ordem = 1")
 
             strsqlRec.AppendLine("LEFT JOIN InadimpRecup")
             strsqlRec.AppendLine("     ON Parcelas.Empresa_prc = InadimpRecup.Empresa_iep")
@@ -363,7 +363,7 @@ Public Class GerInadimplenciaRecuperacao
             strsqlAuxRec.AppendLine("MIN(Parcelas.NumParcGer_Prc) AS NumParcGer_Prc, Parcelas.DiasDeAtraso ")
 
             strsqlAuxRec.AppendLine("FROM ")
-            strsqlAuxRec.AppendLine("     (SELECT Empresa_prc, Obra_Prc, NumVend_prc, NumParc_Prc, Tipo_Prc, NumParcGer_Prc, Data_Prc,")
+            strsqlAuxRec.AppendLine("     (SELECT Empresa_prc, Obra_Prc, NumVend_prc, NumParc_Prc, Tipo_Prc, NumParcGer_Prc, Data_Prc, ROW_NUMBER() OVER (PARTITION BY Empresa_prc, Obra_Prc, NumVend_prc ORDER BY Data_Prc, NumParc_Prc, Tipo_Prc, NumParcGer_Prc) AS Ordem,")
 
             strsqlAuxRec.AppendFormat("   DATEDIFF(DAY, Data_prc, '{0}') AS DiasDeAtraso", Format(Now(), "MM/dd/yyyy"))
             strsqlAuxRec.AppendLine("	    FROM ContasReceber")
@@ -380,7 +380,7 @@ Public Class GerInadimplenciaRecuperacao
             strsqlAuxRec.AppendLine("ON MaioresParcelas.Empresa_prc = Parcelas.Empresa_prc")
             strsqlAuxRec.AppendLine("AND MaioresParcelas.Obra_Prc = Parcelas.Obra_Prc")
             strsqlAuxRec.AppendLine("AND MaioresParcelas.NumVend_prc = Parcelas.NumVend_prc")
-            strsqlAuxRec.AppendLine("AND MaioresParcelas.DiasDeAtraso = Parcelas.DiasDeAtraso")
+            strsqlAuxRec.AppendLine("AND MaioresParcelas.DiasDeAtraso = Parcelas.DiasDeAtraso AND Parcelas.Ordem = 1")
 
             strsqlAuxRec.AppendLine("LEFT JOIN InadimpRecup")
             strsqlAuxRec.AppendLine("     ON Parcelas.Empresa_prc = InadimpRecup.Empresa_iep")
@@ -469,7 +469,7 @@ Public Class GerInadimplenciaRecuperacao
             strsqlAuxRec.AppendLine("MIN(Parcelas.NumParcGer_Prc) AS NumParcGer_Prc, Parcelas.DiasDeAtraso ")
 
             strsqlAuxRec.AppendLine("FROM ")
-            strsqlAuxRec.AppendLine("     (SELECT Empresa_prc, Obra_Prc, NumVend_prc, NumParc_Prc, Tipo_Prc, NumParcGer_Prc, Data_Prc,")
+            strsqlAuxRec.AppendLine("     (SELECT Empresa_prc, Obra_Prc, NumVend_prc, NumParc_Prc, Tipo_Prc, NumParcGer_Prc, Data_Prc, ROW_NUMBER() OVER (PARTITION BY Empresa_prc, Obra_Prc, NumVend_prc ORDER BY Data_Prc, NumParc_Prc, Tipo_Prc, NumParcGer_Prc) AS Ordem,")
 
             strsqlAuxRec.AppendFormat("   DATEDIFF(DAY, Data_prc, '{0}') AS DiasDeAtraso", Format(Now(), "MM/dd/yyyy"))
             strsqlAuxRec.AppendLine("	    FROM ContasReceber")
@@ -486,7 +486,7 @@ Public Class GerInadimplenciaRecuperacao
             strsqlAuxRec.AppendLine("ON MaioresParcelas.Empresa_prc = Parcelas.Empresa_prc")
             strsqlAuxRec.AppendLine("AND MaioresParcelas.Obra_Prc = Parcelas.Obra_Prc")
             strsqlAuxRec.AppendLine("AND MaioresParcelas.NumVend_prc = Parcelas.NumVend_prc")
-            strsqlAuxRec.AppendLine("AND MaioresParcelas.DiasDeAtraso = Parcelas.DiasDeAtraso")
+            strsqlAuxRec.AppendLine("AND MaioresParcelas.DiasDeAtraso = Parcelas.DiasDeAtraso AND Parcelas.Ordem = 1")
 
             strsqlAuxRec.AppendLine("LEFT JOIN InadimpRecup")
             strsqlAuxRec.AppendLine("     ON Parcelas.Empresa_prc = InadimpRecup.Empresa_iep")

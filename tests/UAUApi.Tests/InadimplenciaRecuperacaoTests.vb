@@ -196,7 +196,8 @@ Public Class InadimplenciaRecuperacaoTests
         api.Executar("INSERT INTO ObrUsr (Usr_uo, Emp_uo, Obr_uo) VALUES ('', 19600, 'IR19')")
         api.Executar("INSERT INTO ContasReceber (NumParc_Prc, Tipo_Prc, NumParcGer_Prc, Empresa_prc, Obra_Prc, NumVend_prc, Data_Prc, Valor_Prc, Cliente_Prc) VALUES " &
             "(2, 'P', 2, 19600, 'IR19', 19600, '2024-02-10', 100, 19600), (1, 'P', 1, 19600, 'IR19', 19600, '2024-01-10', 100, 19600), (3, 'P', 3, 19600, 'IR19', 19600, '2099-01-10', 100, 19600), " &
-            "(1, 'P', 1, 19600, 'IR19', 19601, '2024-03-10', 100, 19601), (1, 'P', 1, 19600, 'IR19', 19602, '2024-03-10', 100, 19601)")
+            "(1, 'P', 1, 19600, 'IR19', 19601, '2024-03-10', 100, 19601), (1, 'P', 1, 19600, 'IR19', 19602, '2024-03-10', 100, 19601), " &
+            "(2, 'P', 2, 19600, 'IR19', 42101, '2024-03-10', 100, 19601), (1, 'S', 3, 19600, 'IR19', 42101, '2024-03-10', 100, 19601)")
         api.Executar("INSERT INTO InadimpEtapaGeral (Num_ieg, DiasAtraso_ieg, TituloEtapa_ieg, Descr_ieg, UsrCad_ieg, DataCad_ieg, AtInat_ieg) VALUES (19600, 10, 'Aviso 19600', 'Carta', '', '2024-01-01', 0)")
         api.Executar("INSERT INTO InadimpRecup (Num_iep, Empresa_iep, Obra_iep, NumVend_iep, NumParc_iep, TipoPrc_iep, NumParcGer_iep, DataCad_iep, UsrCad_iep, Status_iep) VALUES " &
             "(19600, 19600, 'IR19', 19600, 1, 'P', 1, '2024-03-01', '', 0), (19602, 19600, 'IR19', 19602, 1, 'P', 1, '2024-03-01', '', 2)")
@@ -206,9 +207,16 @@ Public Class InadimplenciaRecuperacaoTests
         Assert.Equal($"1 {(Date.Today - #2024-01-10#).Days}", $"{parcela("NumParc_Prc")} {parcela("DiasDeAtraso")}")
         Dim grade = Function(responsavel As String) String.Join("|", Linhas(api.Postar("InadimplenciaRecuperacao/ConsultarGridRecuperacao", "{""listaemp_obr"":""19600|IR19"",""listade_status"":""2"",""usuario_responsavel"":""" & responsavel & """}")).
             Where(Function(l) CInt(l("Empresa_iep")) = 19600).Select(Function(l) $"{l("Num_iep")} {l("NumVend_iep")} {l("Nome_pes")} {l("Status_iep")} {l("PossuiPendente")} {l("PossuiEtapa")}"))
-        Dim atrasadas = "|0 19601 Devedor 19601 3 FALSE FALSE|0 19602 Devedor 19601 3 FALSE FALSE"
+        Dim atrasadas = "|0 19601 Devedor 19601 3 FALSE FALSE|0 19602 Devedor 19601 3 FALSE FALSE|0 42101 Devedor 19601 3 FALSE FALSE"
         Assert.Equal("19600 19600 Devedor 19600 0 TRUE TRUE" & atrasadas, grade(""))
         Assert.Equal(atrasadas.Substring(1), grade("outro19"))
+
+        ' Sale 42101's two most overdue installments fall on one day: the installment answered and opened is one of them
+        ' (the lowest number, 1 of type S, general 3), not the lowest of each column (1, P, 2), which no row holds.
+        Dim mesmoDia = Linhas(api.Postar("InadimplenciaRecuperacao/ConsultarParcelaInadimplente", "{""empresa"":19600,""obra"":""IR19"",""venda"":42101}")).Single()
+        Assert.Equal("1 S 3", $"{mesmoDia("NumParc_Prc")} {mesmoDia("Tipo_Prc")} {mesmoDia("NumParcGer_Prc")}")
+        Dim codigo = CInt(api.Postar("InadimplenciaRecuperacao/InseriParcelaInadimplente", "{""empresa"":19600,""obra"":""IR19"",""venda"":42101}"))
+        Assert.Equal("1 S 3", CStr(api.Executar($"SELECT CAST(NumParc_iep AS VARCHAR(10)) + ' ' + TipoPrc_iep + ' ' + CAST(NumParcGer_iep AS VARCHAR(10)) FROM InadimpRecup WHERE Num_iep = {codigo} AND NumVend_iep = 42101")))
     End Sub
 
     ''' <summary>A general stage a recovery's stage is based on is not deleted (HaEtapa).</summary>
