@@ -55,6 +55,8 @@ Public Class InsumosGeralTests
 
         api.Postar("InsumosGeral/AtualizarInsumosGeral", "{""listaInsumosAtualizar"":[{""codigo"":""I23020"",""descricao"":""Tinta acrilica 23020"",""preco"":""12.5"",""frequenciaCompra"":"" T472"",""comoPagar"":"" T472""}," &
                    "{""codigo"":""I23021"",""descricao"":""Verniz 23021"",""preco"":""21.75"",""capacidadeDiariaTrabalho"":"" 08:30""}]}")
+        ' The payment type goes again at once: Proposta/BuscaTiposVencimento lists every type.
+        api.Executar("DELETE FROM TipoVenc WHERE Cod_tv = 'T472'")
 
         Dim valores = Function(coluna As String) From codigo In {"I23020", "I23021"} Select api.Executar($"SELECT {coluna} FROM InsumosGeral WHERE Cod_ins = '{codigo}'")
         Assert.Equal({"Tinta acrilica 23020", "Verniz 23021"}, valores("Descr_ins").Select(Function(v) CStr(v)))
