@@ -271,9 +271,11 @@ Partial Public Class PropostaController
 
                 ' Must stay after the proposal header and the parcel log are filled, since it
                 ' reads both. The net total is total plus surcharge minus discount; for example
-                ' 100000 + 2000 - 5000 gives 97000. It runs even when the parcel log was empty and
-                ' the parameter list was never set.
-                RetirarDifParamParcelas(propostaRetorno.propostaParamParcelas, propostaRetorno.proposta.valorTotalProposta + propostaRetorno.proposta.acrescimo - propostaRetorno.proposta.desconto)
+                ' 100000 + 2000 - 5000 gives 97000. With an empty parcel log the parameter list
+                ' was never set, and there is nothing to adjust.
+                If Not IsNothing(propostaRetorno.propostaParamParcelas) Then
+                    RetirarDifParamParcelas(propostaRetorno.propostaParamParcelas, propostaRetorno.proposta.valorTotalProposta + propostaRetorno.proposta.acrescimo - propostaRetorno.proposta.desconto)
+                End If
 
                 objPropostaVendaSeguro = New PropostaVendaSeguro
                 objPropostaVendaSeguro = GerPropostaVenda.ConsultarPropostaVendaSeguro(request.numProposta)
