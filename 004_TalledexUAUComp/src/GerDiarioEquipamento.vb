@@ -349,11 +349,11 @@ Public Class GerDiarioEquipamento
             oRet.Sucesso = True
             Dim infoDadosSalvo As UAU.Repositorio.DiarioEquipamentoInfo = ConsultarDadosPorCodigoESequencia(infoDados.NumPatEqu_DiaEqu, infoDados.NumSeq_DiaEqu).GetInfoData
             If Not infoDadosSalvo.IsColumnNull("HorimetroRetorno_DiaEqu") Then
-                ' A changed arrival date or arrival reading is blocked once the next sequence
+                ' A changed or removed arrival date or arrival reading is blocked once the next sequence
                 ' exists, because that entry's proposed starting reading was copied from this
                 ' arrival. An entry saved without an arrival reading can still be edited
                 ' freely.
-                If infoDados.DataRetorno_DiaEqu <> infoDadosSalvo.DataRetorno_DiaEqu OrElse infoDadosSalvo.HorimetroRetorno_DiaEqu <> infoDados.HorimetroRetorno_DiaEqu Then
+                If infoDados.IsColumnNull("DataRetorno_DiaEqu") OrElse infoDados.IsColumnNull("HorimetroRetorno_DiaEqu") OrElse infoDados.DataRetorno_DiaEqu <> infoDadosSalvo.DataRetorno_DiaEqu OrElse infoDadosSalvo.HorimetroRetorno_DiaEqu <> infoDados.HorimetroRetorno_DiaEqu Then
                     'retorno alterado, verificar se existe registro posterior
                     infoDados = ConsultarDadosPorCodigoESequencia(infoDados.NumPatEqu_DiaEqu, infoDados.NumSeq_DiaEqu + 1).GetInfoData
                     If infoDados.NumSeq_DiaEqu <> 0 Then

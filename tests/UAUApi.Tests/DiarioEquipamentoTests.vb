@@ -122,4 +122,18 @@ Public Class DiarioEquipamentoTests
             """CodOperador_DiaEqu"":55400,""EmpObrLotacao_DiaEqu"":32756,""CodObrLotacao_DiaEqu"":""DE554"",""UsrCad_DiaEqu"":""ANA"",""DataCad_DiaEqu"":""2024-03-01""}}")
         Assert.Equal("Revisado", CStr(api.Executar("SELECT DescServ_DiaEqu FROM DiarioEquipamento WHERE NumPatEqu_DiaEqu = 55400")))
     End Sub
+
+    ''' <summary>An entry altered with its arrival taken off (no later entry stands on it) is saved without an arrival.</summary>
+    <Fact>
+    Public Sub ChegadaRetiradaDaEntradaSemPosteriorEGravada()
+        api.Permitir("PTAPONTAMENTODIARIO")
+        Equipamento(44110, 4411, "DE441")
+        api.Executar("INSERT INTO DiarioEquipamento (NumPatEqu_DiaEqu, NumSeq_DiaEqu, DataSaida_DiaEqu, HorimetroSaida_DiaEqu, DataRetorno_DiaEqu, HorimetroRetorno_DiaEqu, CodOperador_DiaEqu) VALUES " &
+            "(44110, 1, '2024-03-01 08:00', 100, '2024-03-01 17:00', 150, 44110)")
+
+        api.Postar("DiarioEquipamento/GravarDados", "{""usuario_logado"":"""",""info_dados"":{""NumPatEqu_DiaEqu"":44110,""NumSeq_DiaEqu"":1,""DataSaida_DiaEqu"":""2024-03-01T08:00:00""," &
+            """HorimetroSaida_DiaEqu"":100,""Origem_DiaEqu"":""Patio"",""DescServ_DiaEqu"":""Ainda na obra"",""CodOperador_DiaEqu"":44110,""EmpObrLotacao_DiaEqu"":4411," &
+            """CodObrLotacao_DiaEqu"":""DE441"",""UsrCad_DiaEqu"":""ANA"",""DataCad_DiaEqu"":""2024-03-01""}}")
+        Assert.Equal("Ainda na obra 0", CStr(api.Executar("SELECT DescServ_DiaEqu + ' ' + CAST(COUNT(HorimetroRetorno_DiaEqu) + COUNT(DataRetorno_DiaEqu) AS VARCHAR) FROM DiarioEquipamento WHERE NumPatEqu_DiaEqu = 44110 GROUP BY DescServ_DiaEqu")))
+    End Sub
 End Class
