@@ -111,7 +111,7 @@ Partial Public Class GerProspect
 
             totalRegistros = CType(rpProspect.RowCount, String)
             'Carrega e sempre pega os registros do inicio da página
-            Return rpProspect.LoadSqlRecordset(MontarConsultaSimulandoPaginacao(qtdRegistros, numPagina, rpProspect, orderBy))
+            Return rpProspect.ExecuteSqlParameter(MontarConsultaSimulandoPaginacao(qtdRegistros, numPagina, rpProspect, orderBy), rpProspect.Query.QueryParameters)
         Catch ex As Exception
             Throw
         End Try

@@ -585,6 +585,18 @@ Public Class ProspectTests
         Assert.Equal("3: 70103", $"{pagina("totalRegistros")}: {String.Join(",", pagina("prospects").Select(Function(p) CStr(p("Num_ppt"))))}")
     End Sub
 
+    ''' <summary>The paged prospect search of one responsible (Hierarquia, not all prospects) lists only that responsible's prospects.</summary>
+    <Fact>
+    Public Sub ProspectsPaginadosDoResponsavel()
+        api.Executar("INSERT INTO Pessoas (Cod_pes, Nome_pes) VALUES (49015, 'Rosa 49015'), (49016, 'Davi 49016')")
+        api.Executar("INSERT INTO Prospect (Num_ppt, Nome_ppt, Tipo_ppt, DataCad_ppt, UsrCad_ppt, CodPesRespons_ppt) VALUES " &
+                     "(49010, 'Ana 49010', 0, '2024-05-02', 'ANA', 49015), (49011, 'Rui 49011', 0, '2024-05-02', 'ANA', 49016)")
+
+        Dim pagina = JObject.Parse(api.Postar("Prospect/ConsultarProspectsComFiltroEPaginacao", "{""enum_opcao"": 0, ""cod_responsavel"": ""49015"", ""enumop_visao"": 2, ""enumbuscar_por"": 0, " &
+                                              """valor_pesquisar"": """", ""qtd_registros"": 10, ""num_pagina"": 1, ""order_by"": ""Num_ppt ASC"", ""todos_prospect"": false}"))
+        Assert.Equal("1: 49010", $"{pagina("totalRegistros")}: {String.Join(",", pagina("prospects").Select(Function(p) CStr(p("Num_ppt"))))}")
+    End Sub
+
     ''' <summary>The prospect search by registration date ("dd/mm/yyyy|dd/mm/yyyy") lists the prospects registered in that span.</summary>
     <Fact>
     Public Sub BuscaDeProspectsPorDataDeCadastro()
