@@ -183,6 +183,23 @@ Public Class AcompContratosTests
         Assert.Equal("""F14""", api.Postar("AcompContratos/BuscarObraFiscal", "{""r_emp"":14006,""obra"":""W14""}"))
     End Sub
 
+    ''' <summary>A follow-up saved for an item with no structure (no sequence, no structure item) is listed in the user's open services.</summary>
+    <Fact>
+    Public Sub AcompanhamentoSemEstruturaListadoNosServicosAbertos()
+        api.Permitir("OBACCONT")
+        api.Executar("INSERT INTO Empresas (Codigo_emp, Desc_emp) VALUES (20170, 'Empresa 20170')")
+        api.Executar("INSERT INTO Obras (Empresa_obr, Cod_obr, Descr_obr, Status_obr, TipoObra_obr) VALUES (20170, 'W4017', 'Obra 40170', 0, 0)")
+        api.Executar("INSERT INTO ObrUsr (Usr_uo, Emp_uo, Obr_uo) VALUES ('u40170', 20170, 'W4017')")
+        api.Executar("INSERT INTO Contratos (Empresa_cont, Cod_cont, Obra_cont, DtInicio_cont, DtFim_cont, Situacao_cont, Status_cont, Objeto_cont) VALUES (20170, 40170, 'W4017', '2024-01-01', '2099-12-31', 0, 1, 'Pintura')")
+        api.Executar("INSERT INTO ItensContrato (Empresa_itens, Contrato_itens, Item_itens, Serv_itens, Qtde_itens, Preco_itens, TipoServMat_Itens) VALUES (20170, 40170, 1, 'S4017', 100, 20, 0)")
+        api.Postar("AcompContratos/GravarAcompanhamentoContrato", "{""acomp_exec_contrato"":{""QtdeAcomp_aec"":4,""TipoTotalizacao_aec"":1,""Empresa_aec"":20170,""Contrato_aec"":40170," &
+            """Item_aec"":1,""Serv_aec"":""S4017"",""Porc_aec"":4,""Status_aec"":0,""DtInicio_aec"":""2024-03-01"",""DtFim_aec"":""2024-03-01""}," &
+            """casadec_cont"":{""Qtde"":2,""Preco"":2,""Total"":2},""casadec_geral"":{""Qtde"":2,""Preco"":2,""Total"":2},""obra"":""W4017"",""empresa_ativa"":20170}")
+
+        Dim servicos = JArray.Parse(api.Postar("AcompContratos/ExportarServicosPorEmpresaObraUsuario", "{""codigo_empresa"":20170,""codigo_obra"":""W4017"",""usuario"":""u40170""}"))
+        Assert.Equal("40170 1 S4017 80", String.Join("|", servicos.Select(Function(l) $"{l("Contrato_aec")} {l("Cod_aec")} {l("Serv_aec")} {CDbl(l("ValorTotal"))}")))
+    End Sub
+
     ''' <summary>
     ''' An open follow-up of a structure item whose service's open inspection (FVS) is kept by unit and structure lists the
     ''' questionnaire of the service's screen answered for that unit and structure as answered (Respondido 1).

@@ -63,7 +63,7 @@ Public Class AcompContratosController
                 servico = New Models.AcompanhamentosServicos.APP.Servicos
                 servico.Anexos_aec = InteiroNull(row("Anexos_aec"))
                 servico.CodGeral_aec = InteiroNull(row("CodGeral_aec"))
-                servico.CodItem_aec = CStr(row("CodItem_aec"))
+                servico.CodItem_aec = CStr(IIf(IsDBNull(row("CodItem_aec")), String.Empty, row("CodItem_aec")))
                 servico.CodPes_cont = InteiroNull(row("CodPes_cont"))
                 servico.Cod_aec = InteiroNull(row("Cod_aec"))
                 servico.Cod_obr = CStr(row("Cod_obr"))
@@ -79,7 +79,7 @@ Public Class AcompContratosController
                 servico.Porc_aec = CInt(row("Porc_aec"))
                 servico.Preco_itens = CDbl(row("Preco_itens"))
                 servico.Qtde_aec = CDbl(row("Qtde_aec"))
-                servico.Sequencia_aec = CInt(row("Sequencia_aec"))
+                servico.Sequencia_aec = InteiroNull(row("Sequencia_aec"))
                 servico.Serv_aec = CStr(row("Serv_aec"))
                 servico.ValorTotal = CDbl(row("ValorTotal"))
                 servico.Status_aec = CInt(row("Status_aec"))
