@@ -421,7 +421,7 @@ Partial Public Class GerManutencaoPat
 
                 For Each linha As DataRow In _ItensManut.GetDataSet().Tables(0).Rows
 
-                    SubTotal = linha.Item("SubTotal")
+                    SubTotal = If(IsDBNull(linha.Item("SubTotal")), 0, linha.Item("SubTotal"))
                     NumeroManutencao = linha.Item("NumMnt_ItensMnt")
                     NumeroPatrimonio = linha.Item("NumPat_ItensMnt")
 

@@ -183,4 +183,26 @@ Public Class ManutencaoPatrimonioTests
             "{""periodo_de"":""2024-05-01"",""periodo_ate"":""2024-05-31"",""status"":"""",""tipo_manutencao"":"""",""codigo_empresa"":32765,""codigo_obra"":""M7000""}"))(0).First.First.Skip(1)
         Assert.Equal({"1"}, linhas.Select(Function(l) CStr(l("Num_Mnt"))))
     End Sub
+
+    ''' <summary>
+    ''' A maintenance whose only item was saved with no quantity or price (both optional) is read back with its item and
+    ''' totals of 0, alone and in its work's list, not answered with a server error.
+    ''' </summary>
+    <Fact>
+    Public Sub ManutencaoComItemSemPrecoTemTotaisZerados()
+        api.Executar("INSERT INTO Patrimonio (Num_Pat, Empresa_Pat, Obra_Pat, CodPat_Pat) VALUES (40210, 20210, 'M4021', 'P4021')")
+        api.Executar("INSERT INTO Manutencao (NumPat_Mnt, Num_Mnt, Empresa_Mnt, Obra_Mnt, Status_Mnt, Tipo_mnt, DataCad_Mnt) VALUES (40210, 1, 20210, 'M4021', 0, 0, '2024-05-10')")
+        api.Executar("INSERT INTO InsumosGeral (Cod_ins, Descr_ins) VALUES ('I4021', 'Filtro 40210')")
+        api.Executar("INSERT INTO UnidInsumoGeral (CodIns_UnIns, CodUn_UnIns, Padrao_UnIns) VALUES ('I4021', 'un', 1)")
+        api.Postar("ManutencaoPatrimonio/GravarItensManutencao", "{""numero_manutencao"":1,""numero_patrimonio"":40210,""itens_manutencao"":[" &
+            "{""num_itensmnt"":1,""nummnt_itensmnt"":1,""numpat_itensmnt"":40210,""codins_itensmnt"":""I4021""}]}")
+        Dim totais = Function(l As JToken) $"{l("Num_Mnt")} {CDbl(l("SubTotal"))} {CDbl(l("Total"))}"
+
+        Dim relacao = JArray.Parse(api.Postar("ManutencaoPatrimonio/ObterRelacaoManutencaoEItensManutecao", "{""numero_manutencao"":1,""numero_patrimonio"":40210}"))
+        Assert.Equal("1 0 0", totais(relacao(0)("Manutencao")(1)))
+        Assert.Equal({"I4021 Filtro 40210"}, relacao(1)("ItensManut").Skip(1).Select(Function(l) $"{l("CodIns_ItensMnt")} {l("Descr_ins")}"))
+        Dim linhas = JArray.Parse(api.Postar("ManutencaoPatrimonio/ObterRelacaoETotaisManutencaoPatrimonio",
+            "{""periodo_de"":""2024-05-01"",""periodo_ate"":""2024-05-31"",""status"":"""",""tipo_manutencao"":"""",""codigo_empresa"":20210,""codigo_obra"":""M4021""}"))(0).First.First.Skip(1)
+        Assert.Equal({"1 0 0"}, linhas.Select(totais))
+    End Sub
 End Class
