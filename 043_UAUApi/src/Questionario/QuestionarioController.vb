@@ -345,7 +345,8 @@ Namespace Questionario
                     Dim repValores As New Talledex.UAU.Repositorio.ValoresResp
                     For Each dtv As DataRowView In request.dsrespostas_quest.Tables("RespostasQuest").DefaultView
                         If gerQuestionario.ConsultarPerguntasPorChave(dtv("NumPergForm_Resp"), dtv("NumForm_Resp")).RowCount > 0 Then
-                            If gerQuestionario.ConsultarValoresDasRespostasPorChave(dtv("NumValResp_Resp"), dtv("NumForm_Resp"), dtv("NumPergForm_Resp")).RowCount > 0 Then
+                            repValores = gerQuestionario.ConsultarValoresDasRespostasPorChave(dtv("NumValResp_Resp"), dtv("NumForm_Resp"), dtv("NumPergForm_Resp"))
+                            If repValores.RowCount > 0 Then
                                 If mquestNumPerg <> Short.Parse(dtv("NumPergForm_Resp").ToString) AndAlso mquestNumResp <> Integer.Parse(dtv("Num_Resp").ToString) Then
                                     mquestNumRespUsadoInsert = gerQuestionario.ProximoNumResposta(Short.Parse(dtv("NumForm_Resp").ToString), Short.Parse(dtv("NumPergForm_Resp").ToString), dtv("IdentQuest_Resp").ToString)
                                     mquestNumPerg = Short.Parse(dtv("NumPergForm_Resp").ToString)
@@ -364,6 +365,7 @@ Namespace Questionario
                                 repRespostas.NumPergForm_Resp = dtv("NumPergForm_Resp")
                                 repRespostas.NumValResp_Resp = dtv("NumValResp_Resp")
                                 repRespostas.Observ_Resp = dtv("Observ_Resp")
+                                repRespostas.Peso_Resp = repValores.Peso_ValResp
                                 repRespostas.Num_Resp = mquestNumRespUsadoInsert
                                 repRespostas.UsrCad_Resp = request.login
                                 repRespostas.DataCad_Resp = DateTime.Today
