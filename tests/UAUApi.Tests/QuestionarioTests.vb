@@ -375,4 +375,27 @@ Public Class QuestionarioTests
 
         Assert.Equal(2D, CDec(api.Executar("SELECT Peso_Resp FROM RespostasQuest WHERE NumForm_Resp = 29730 AND IdentQuest_Resp = 'P29730' AND NumValResp_Resp = 1")))
     End Sub
+    ''' <summary>
+    ''' The answers ImportarDadosQuestionario hands the pocket come back through ExportarDadosQuestionario as they were
+    ''' exported: an answer stored with no observation (as GravarQuestionarioMOB stores one) is written again with none,
+    ''' beside the answer that has one.
+    ''' </summary>
+    <Fact>
+    Public Sub RespostaSemObservacaoVoltaDoPocket()
+        api.Executar("INSERT INTO Formulario (Num_Form, Descr_Form, AtInat_form, RespObrigat_Form, Anexos_Form) VALUES (29520, 'Vistoria 29520', 0, 0, 0)")
+        api.Executar("INSERT INTO PergFormulario (Num_PergForm, NumForm_PergForm, Descr_PergForm, TipoResp_PergForm, TipoObjeto_PergForm, NumColunas_PergForm, Ordem_PergForm) VALUES (1, 29520, 'Piso', 0, 0, 1, 1), (2, 29520, 'Teto', 0, 0, 1, 2)")
+        api.Executar("INSERT INTO ValoresResp (Num_ValResp, NumForm_ValResp, NumPerg_ValResp, Resp_ValResp, ComObs_ValResp, Ordem_ValResp, ObsObrigatorio_ValResp, Peso_ValResp, Anexos_ValResp) VALUES (1, 29520, 1, 'Ruim', 1, 1, 0, 3, 0), (1, 29520, 2, 'Bom', 0, 1, 0, 4, 0)")
+        api.Executar("INSERT INTO QuestionarioPocket (NumForm_qtp, Identificador_qtp, UsrCad_qtp, DataCad_qtp, Obs_qtp, UsrResp_qtp) VALUES (29520, 'P29520', 'ANA', '2024-01-10', 'Coletado', 'ANA')")
+        api.Executar("INSERT INTO RespostasQuest (NumPergForm_Resp, NumForm_Resp, IdentQuest_Resp, NumValResp_Resp, Num_Resp, Observ_Resp, Peso_Resp) VALUES (1, 29520, 'P29520', 1, 1, 'trinca', 3), (2, 29520, 'P29520', 1, 1, NULL, 4)")
+
+        Dim exportado = JArray.Parse(api.Postar("Questionario/ImportarDadosQuestionario", JsonConvert.SerializeObject(New With {.ds_json =
+            "[{""QuestionarioImportado"":[{""NumForm_qtp"":""System.Int16"",""Identificador_qtp"":""System.String""},{""NumForm_qtp"":29520,""Identificador_qtp"":""P29520""}]}]"}))).
+            SelectMany(Function(t) CType(t, JObject).Properties()).Single(Function(p) p.Name = "RespostaQuest").Value
+        api.Postar("Questionario/RemoverRespostasUau", "{""num_form"":29520,""identificador"":""P29520""}")
+        api.Postar("Questionario/ExportarDadosQuestionario", JsonConvert.SerializeObject(New With {.num_form = 29520, .identificador = "P29520", .login = "ANA", .mdata_aplicacao = "2024-02-04",
+            .dsrespostas_quest_json = New JArray(New JObject(New JProperty("RespostasQuest", exportado))).ToString()}))
+
+        Dim observacao = Function(pergunta As Integer) CStr(api.Executar($"SELECT ISNULL(CAST(Observ_Resp AS VARCHAR(20)), '-') FROM RespostasQuest WHERE NumForm_Resp = 29520 AND IdentQuest_Resp = 'P29520' AND NumPergForm_Resp = {pergunta}"))
+        Assert.Equal({"trinca", "-"}, {observacao(1), observacao(2)})
+    End Sub
 End Class

@@ -364,7 +364,7 @@ Namespace Questionario
                                 repRespostas.IdentQuest_Resp = dtv("IdentQuest_Resp")
                                 repRespostas.NumPergForm_Resp = dtv("NumPergForm_Resp")
                                 repRespostas.NumValResp_Resp = dtv("NumValResp_Resp")
-                                repRespostas.Observ_Resp = dtv("Observ_Resp")
+                                repRespostas.Observ_Resp = If(IsDBNull(dtv("Observ_Resp")), Nothing, dtv("Observ_Resp"))
                                 repRespostas.Peso_Resp = repValores.Peso_ValResp
                                 repRespostas.Num_Resp = mquestNumRespUsadoInsert
                                 repRespostas.UsrCad_Resp = request.login
