@@ -33,12 +33,12 @@ Partial Public Class GerPessoas
                 ' Although the label lists 0 as a choice, a value of 0 is stored as null.
                 If pes.GetValueColumn(pes.ColumnNames.Corresp_pf) = 0 Then pes.SetColumnNull(pes.ColumnNames.Corresp_pf)
                 .AdicionarCampo(New Campo("Correspondência:  0-Nenhum, 1 - comercial, 2 - Residêncial", "Corresp_pf", pes.GetValueColumn(pes.ColumnNames.Corresp_pf)))
-                .AdicionarCampo(New Campo("Estado civil", "Estciv_pf", pes.Estciv_pf))
+                .AdicionarCampo(New Campo("Estado civil", "Estciv_pf", pes.GetValueColumn(pes.ColumnNames.Estciv_pf)))
                 .AdicionarCampo(New Campo("Número doc apresentado", "Doc_pf", pes.Doc_pf))
                 .AdicionarCampo(New Campo("Tipo documento(Rg,passaporte...)", "Tdoc_pf", pes.Tdoc_pf))
                 If pes.GetValueColumn(pes.ColumnNames.Dtdoc_pf) = Date.MinValue Then pes.SetColumnNull(pes.ColumnNames.Dtdoc_pf)
                 .AdicionarCampo(New Campo("Data emissão documento", "Dtdoc_pf", pes.GetValueColumn(pes.ColumnNames.Dtdoc_pf)))
-                .AdicionarCampo(New Campo("Sexo", "Sexo_pf", pes.Sexo_pf))
+                .AdicionarCampo(New Campo("Sexo", "Sexo_pf", pes.GetValueColumn(pes.ColumnNames.Sexo_pf)))
                 ' An empty nationality becomes null. Whitespace is not trimmed, so "  " is kept as
                 ' it is.
                 If pes.GetValueColumn(pes.ColumnNames.Nacion_pf) = String.Empty Then pes.SetColumnNull(pes.ColumnNames.Nacion_pf)

@@ -535,6 +535,24 @@ Public Class PessoasTests
         Assert.Equal(0, CInt(api.Executar("SELECT COUNT(*) FROM Pessoas WHERE Nome_pes = 'Caio 44002'")))
     End Sub
 
+    ''' <summary>
+    ''' A new natural person whose individual data hold only the code (no marital status, no sex: both may be null, the
+    ''' request stores null for a value left out) is saved, its individual row with both null.
+    ''' </summary>
+    <Fact>
+    Public Sub PessoaFisicaSemEstadoCivilNemSexoEGravada()
+        api.Executar("INSERT INTO Usuarios (Login_usr, Nome_usr) VALUES ('U78001', 'Cadastro 78001')")
+        api.Executar("INSERT INTO Pessoas (Cod_pes, Nome_pes) VALUES (78000, 'Base 78000')")
+
+        Dim texto = api.Postar("Pessoas/GravarPessoa", "{""info_pes"":{""cod_pes"":0,""nome_pes"":""Lara 78001"",""tipo_pes"":0,""cpf_pes"":""78001780058"",""status_pes"":1," &
+            """dtcad_pes"":""2024-01-10"",""usrcad_pes"":""U78001"",""atinat_pes"":0,""cadastradoprefeituragyn_pes"":false,""habilitadoriscosacado_pes"":false}," &
+            """info_pesfis"":{""cod_pf"":0}}")
+
+        Assert.True(JObject.Parse(texto).Value(Of Boolean)("Sucesso"), texto)
+        Dim codigo = JObject.Parse(texto).Value(Of Integer)("CodigoPessoa")
+        Assert.Equal(1, CInt(api.Executar($"SELECT COUNT(*) FROM PesFis WHERE Cod_pf = {codigo} AND Estciv_pf IS NULL AND Sexo_pf IS NULL")))
+    End Sub
+
     ''' <summary>A person sent to be changed under a code no person has is refused as not existing, and nobody is saved.</summary>
     <Fact>
     Public Sub PessoaAlteradaComCodigoInexistenteERecusada()
