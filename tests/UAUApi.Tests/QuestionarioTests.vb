@@ -359,26 +359,12 @@ Public Class QuestionarioTests
         Assert.True(resposta.Value(Of Boolean)("Sucesso"), resposta.ToString())
         Assert.Equal("depois ANA 2024-03-01", CStr(api.Executar("SELECT CAST(Observ_Resp AS VARCHAR(20)) + ' ' + ISNULL(UsrCad_Resp, '-') + ' ' + ISNULL(CONVERT(VARCHAR(10), DataCad_Resp, 120), '-') FROM RespostasQuest WHERE NumForm_Resp = 13950 AND Num_Resp = 1")))
     End Sub
-    ''' <summary>
-    ''' Answers brought back from the pocket (ExportarDadosQuestionario) are stored with the weight of the option answered, as
-    ''' a questionnaire saved from the screen stores it: option 1 of weight 2 is stored with 2.
-    ''' </summary>
-    <Fact>
-    Public Sub RespostaDoPocketGuardaOPesoDaOpcao()
-        api.Executar("INSERT INTO Formulario (Num_Form, Descr_Form, AtInat_form, RespObrigat_Form, Anexos_Form) VALUES (29730, 'Vistoria 29730', 0, 0, 0)")
-        api.Executar("INSERT INTO PergFormulario (Num_PergForm, NumForm_PergForm, Descr_PergForm, TipoResp_PergForm, TipoObjeto_PergForm, NumColunas_PergForm, Ordem_PergForm) VALUES (1, 29730, 'Limpeza', 0, 0, 1, 1)")
-        api.Executar("INSERT INTO ValoresResp (Num_ValResp, NumForm_ValResp, NumPerg_ValResp, Resp_ValResp, ComObs_ValResp, Ordem_ValResp, ObsObrigatorio_ValResp, Peso_ValResp, Anexos_ValResp) VALUES (1, 29730, 1, 'Boa', 0, 1, 0, 2, 0), (2, 29730, 1, 'Ruim', 0, 2, 0, 0, 0)")
 
-        api.Postar("Questionario/ExportarDadosQuestionario", JsonConvert.SerializeObject(New With {.num_form = 29730, .identificador = "P29730", .login = "ANA", .mdata_aplicacao = "2024-05-02",
-            .dsrespostas_quest_json = "[{""RespostasQuest"":[{""NumPergForm_Resp"":""System.Int16"",""NumForm_Resp"":""System.Int16"",""IdentQuest_Resp"":""System.String"",""NumValResp_Resp"":""System.Int32"",""Num_Resp"":""System.Int32"",""Observ_Resp"":""System.String""}," &
-                "{""NumPergForm_Resp"":1,""NumForm_Resp"":29730,""IdentQuest_Resp"":""P29730"",""NumValResp_Resp"":1,""Num_Resp"":1,""Observ_Resp"":""limpa""}]}]"}))
-
-        Assert.Equal(2D, CDec(api.Executar("SELECT Peso_Resp FROM RespostasQuest WHERE NumForm_Resp = 29730 AND IdentQuest_Resp = 'P29730' AND NumValResp_Resp = 1")))
-    End Sub
     ''' <summary>
     ''' The answers ImportarDadosQuestionario hands the pocket come back through ExportarDadosQuestionario as they were
     ''' exported: an answer stored with no observation (as GravarQuestionarioMOB stores one) is written again with none,
-    ''' beside the answer that has one.
+    ''' beside the answer that has one, and each answer with the weight of the option answered (3 and 4), as a
+    ''' questionnaire saved from the screen stores it.
     ''' </summary>
     <Fact>
     Public Sub RespostaSemObservacaoVoltaDoPocket()
@@ -395,7 +381,7 @@ Public Class QuestionarioTests
         api.Postar("Questionario/ExportarDadosQuestionario", JsonConvert.SerializeObject(New With {.num_form = 29520, .identificador = "P29520", .login = "ANA", .mdata_aplicacao = "2024-02-04",
             .dsrespostas_quest_json = New JArray(New JObject(New JProperty("RespostasQuest", exportado))).ToString()}))
 
-        Dim observacao = Function(pergunta As Integer) CStr(api.Executar($"SELECT ISNULL(CAST(Observ_Resp AS VARCHAR(20)), '-') FROM RespostasQuest WHERE NumForm_Resp = 29520 AND IdentQuest_Resp = 'P29520' AND NumPergForm_Resp = {pergunta}"))
-        Assert.Equal({"trinca", "-"}, {observacao(1), observacao(2)})
+        Dim observacao = Function(pergunta As Integer) CStr(api.Executar($"SELECT ISNULL(CAST(Observ_Resp AS VARCHAR(20)), '-') + ' ' + CAST(CAST(Peso_Resp AS INT) AS VARCHAR) FROM RespostasQuest WHERE NumForm_Resp = 29520 AND IdentQuest_Resp = 'P29520' AND NumPergForm_Resp = {pergunta}"))
+        Assert.Equal({"trinca 3", "- 4"}, {observacao(1), observacao(2)})
     End Sub
 End Class
