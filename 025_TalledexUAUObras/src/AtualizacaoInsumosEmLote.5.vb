@@ -137,7 +137,7 @@ Partial Public Class AtualizacaoInsumosEmLote
             ' it; they only add messages.
             _validadosOk = _resultado.Sucesso
 
-            _dtInsumoGeral = _gerInsumosGeral.ConsultarInsumosGeralUnidadePadraoPorChaves(String.Join(",", listInsumosGeralModelo.FindAll(Function(x) x.validado).Select(Function(x) x.codigo).ToArray())).GetToList(Of InsumosGeralInfo)()
+            _dtInsumoGeral = _gerInsumosGeral.ConsultarInsumosGeralUnidadePadraoPorChaves(String.Join(",", listInsumosGeralModelo.FindAll(Function(x) x.validado).Select(Function(x) x.codigo).Distinct().ToArray())).GetToList(Of InsumosGeralInfo)()
             _listInsumosSGQInsert = _gerInsumosGeral.ConsultarInsumosSGQPorChaves(String.Join(",", listInsumosGeralModelo.FindAll(Function(x) x.validado).Select(Function(x) x.codigo).ToArray())).GetToList(Of InsumosSGQInfo)()
             ' Only codes that came back from the query above are used here, so this loads SGQ rows
             ' for items found in InsumosGeral.

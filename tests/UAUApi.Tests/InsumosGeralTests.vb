@@ -186,6 +186,23 @@ Public Class InsumosGeralTests
     End Sub
 
     ''' <summary>
+    ''' A supply with no quality (SGQ) data listed twice in one batch with the same specification gets its quality row, as when
+    ''' listed once, and its change is logged once.
+    ''' </summary>
+    <Fact>
+    Public Sub InsumoRepetidoNoLoteGanhaSeusDadosDeQualidade()
+        api.Permitir("OBINSGER")
+        api.Executar("INSERT INTO ConfigGerais (Item_cfg, Configuracao_cfg, Valor_cfg) SELECT 'ConfGeral', 'WPreUnitCasasDec', '4' WHERE NOT EXISTS (SELECT 1 FROM ConfigGerais WHERE Item_cfg = 'ConfGeral' AND Configuracao_cfg = 'WPreUnitCasasDec')")
+        api.Executar("INSERT INTO InsumosGeral (Cod_ins, Descr_ins, AtInat_ins) VALUES ('I44003', 'Manta 44003', 0)")
+
+        api.Postar("InsumosGeral/AtualizarInsumosGeral", "{""listaInsumosAtualizar"":[{""codigo"":""I44003"",""especificacaoSGQ"":""Norma 44003""},{""codigo"":""I44003"",""especificacaoSGQ"":""Norma 44003""}]}")
+
+        Assert.Equal("Norma 44003", api.Executar("SELECT Especi_ins FROM insumossgq WHERE CodInsumo_ins = 'I44003'"))
+        Dim evento = CStr(api.Executar("SELECT Descricao_ev FROM Eventos WHERE Chave_ev = 'Insumo Geral Em Massa' AND Descricao_ev LIKE '%Norma 44003%'"))
+        Assert.Equal(evento.IndexOf("Insumo: I44003 -"), evento.LastIndexOf("Insumo: I44003 -"))
+    End Sub
+
+    ''' <summary>
     ''' A supply sent with its code in other letters than stored (i23920 for I23920) whose only unit, its current default, is sent
     ''' as no longer default is refused as any supply giving up its default unit with none in its place, and the unit stays default.
     ''' </summary>
