@@ -371,7 +371,7 @@ Partial Public Class GerIntegracaoSPC
             If operadores.Count = 0 Then Return Nothing
 
             operadores = operadores _
-                .OrderByDescending(Function(o) o.CodEmpVinculada.Value) _
+                .OrderByDescending(Function(o) o.CodEmpVinculada.GetValueOrDefault()) _
                 .ToList()
 
             For Each oper In operadores

@@ -138,6 +138,27 @@ Public Class IntegracaoSPCTests
         Assert.Contains("data de nascimento, endereço", JObject.Parse(texto).Value(Of String)("Mensagem"))
     End Sub
 
+    ''' <summary>
+    ''' Two installments of one holder sent to SPC Boa Vista in one remittance under a configuration of the old layout, which the
+    ''' first one's lookup moves to the current layout, are both answered: the second is refused as the current layout's operator
+    ''' (no linked company, no credentials) makes it refused, instead of the whole remittance failing with a server error.
+    ''' </summary>
+    <Fact>
+    Public Sub RemessaSPCComDuasParcelasDepoisDaMudancaDeLayout()
+        api.Executar("INSERT INTO Empresas (Codigo_emp, Desc_emp) VALUES (24010, 'SPC 24010')")
+        api.Executar("INSERT INTO Integracao (Num_int, Nome_int, Ativo_int) VALUES (44010, 'SPCBoaVista', 1)")
+        api.Executar("INSERT INTO IntegracaoConfig (NumInt_intc, Configuracao_intc, Valor_intc, Ativo_intc) VALUES (44010, '24010', '{""IdEmpresa"":24010,""Ip"":""127.0.0.1"",""Porta"":""1"",""Sistema"":0}', 1)")
+        api.Executar("INSERT INTO Pessoas (Cod_pes, Nome_pes, Tipo_pes, Cpf_pes) VALUES (44010, 'Titular 44010', 0, '86288366757')")
+
+        Dim texto = api.Postar("IntegracaoSPC/EnviarRemessaSPC", "{""acao"":""I"",""usuario_logado"":""API"",""listaparcelastitular_selecionadas"":[" &
+            "{""Empresa"":24010,""Obra"":""S4401"",""NumVen"":44010,""TipoPar"":""P"",""numParc"":1,""NumParcGer"":1,""ValParc"":1000,""CodPes"":44010,""DataVenc"":""2024-01-10""}," &
+            "{""Empresa"":24010,""Obra"":""S4401"",""NumVen"":44010,""TipoPar"":""P"",""numParc"":2,""NumParcGer"":2,""ValParc"":1000,""CodPes"":44010,""DataVenc"":""2024-02-10""}]}")
+
+        Dim mensagem = JObject.Parse(texto).Value(Of String)("Mensagem")
+        Assert.Contains("data de nascimento, endereço", mensagem)
+        Assert.Contains("não está vinculada a uma configuração", mensagem)
+    End Sub
+
     Private Function Linhas(rota As String, json As String) As IEnumerable(Of JToken)
         Return CType(JArray.Parse(api.Postar("IntegracaoSPC/" & rota, json))(0), JObject).Properties().First().Value.Skip(1)
     End Function
