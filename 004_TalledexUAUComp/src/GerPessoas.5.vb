@@ -193,6 +193,7 @@ Partial Public Class GerPessoas
             objPessoas.Query.AddResultColumn("Cod_pes")
             objPessoas.Query.AddResultColumn("Nome_pes")
             objPessoas.Query.AddResultColumn("Cpf_pes")
+            objPessoas.Query.Distinct = True
 
             objPessoas.Joins.Add("PesTel", DAL.JoinParameter.enumJoinType.Inner)
             objPessoas.Joins("PesTel").Cod_pes.JoinColumn = "Pes_tel"

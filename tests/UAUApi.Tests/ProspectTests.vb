@@ -1189,6 +1189,17 @@ Public Class ProspectTests
         Assert.Equal({"29140", "29141"}, pessoas("true"))
     End Sub
 
+    ''' <summary>A person found by phone that two prospects hold is listed once, with or without the prospect check.</summary>
+    <Fact>
+    Public Sub PessoaPorTelefoneDeDoisProspectsVemUmaVez()
+        api.Executar("INSERT INTO Pessoas (Cod_pes, Nome_pes, Tipo_pes) VALUES (40180, 'Lia Paiva', 0)")
+        api.Executar("INSERT INTO PesTel (Pes_tel, Fone_tel, Ddd_tel, Tipo_tel, Principal_tel) VALUES (40180, '32224018', '62', 0, 1)")
+        api.Executar("INSERT INTO Prospect (Num_ppt, Nome_ppt, Tipo_ppt, DataCad_ppt, UsrCad_ppt, CodPes_ppt) VALUES (40180, 'Lia Paiva', 0, '2024-05-02', 'ANA', 40180), (40181, 'Lia P.', 0, '2024-05-02', 'ANA', 40180)")
+        Dim pessoas = Function(valida As String) JArray.Parse(api.Postar("Prospect/ConsultarPessoaPorTelefone", "{""d_d_d"":""62"",""telefone"":""32224018"",""valida_pessoa_prosp"":" & valida & "}"))(0)("Pessoas").Skip(1).Select(Function(p) CStr(p("Cod_pes")))
+        Assert.Equal({"40180"}, pessoas("false"))
+        Assert.Equal({"40180"}, pessoas("true"))
+    End Sub
+
     ''' <summary>A person read by code comes back with its phones and, for the prospect screen, its name; an unknown code has an empty name.</summary>
     <Fact>
     Public Sub PessoaLidaPeloCodigoComTelefonesENome()
