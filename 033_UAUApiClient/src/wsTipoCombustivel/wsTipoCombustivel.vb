@@ -124,15 +124,10 @@ Namespace wsTipoCombustivel
                 Throw
             End Try
         End Function
-        ''' <summary>
-        ''' The method name carries "ã", but the route below is written
-        ''' "ValidarExclusaoTipoCombustivel" without it. Renaming the method does not touch the
-        ''' route, while editing the route text changes the endpoint requested.
-        ''' </summary>
         Public Function ValidarExclusãoTipoCombustivel(ByVal CodigoTipoComb As String, ByVal usuarioLogado As String) As String
             Dim resp As RestResponse = Nothing
             Try
-                Me.Resource = "TipoCombustivel\ValidarExclusaoTipoCombustivel"
+                Me.Resource = "TipoCombustivel\ValidarExclusãoTipoCombustivel"
                 Dim request As New UAUApi.Models.TipoCombustivel.ValidarExclusaoTipoCombustivelRequest
                 With request
                     .codigotipo_comb = CodigoTipoComb

@@ -1,0 +1,35 @@
+Imports RestSharp
+
+''' <summary>
+''' The client library (UAUApi.Client) against the started API: each client is built with the fixture's address and the
+''' prefix of the API's routes.
+''' </summary>
+<Collection("Api")>
+Public Class ClienteApiTests
+    Private ReadOnly api As ApiFixture
+
+    Public Sub New(api As ApiFixture)
+        Me.api = api
+    End Sub
+
+    ''' <summary>
+    ''' A client of the started API. Its constructor's fixed header carries the library's placeholder token, whose angle
+    ''' brackets the host's request validation refuses before any route: the header is left out (the site runs without the
+    ''' filter that reads it).
+    ''' </summary>
+    Private Function Cliente(Of T As RestRequest)(criar As Func(Of String, String, T)) As T
+        Dim novo = criar(api.Cliente.BaseAddress.ToString() & "api/v1/", "")
+        novo.Parameters.RemoveAll(Function(p) p.Name = "X-TALLEDEX-Authorization")
+        Return novo
+    End Function
+
+    ''' <summary>The fuel type's deletion check reaches its route (written with "ã") and answers why a type in use stays.</summary>
+    <Fact>
+    Public Sub ValidarExclusaoTipoCombustivelChegaNaRota()
+        api.Permitir("PTTIPOCOMBUSTIVEL")
+        api.Executar("INSERT INTO CombEquipamento (NumPatEqu_Cequ, CodTComb_Cequ) VALUES (87110, 'V4211')")
+        Dim tipos = Cliente(Function(uri, token) New Global.UAUApi.Client.wsTipoCombustivel.wsTipoCombustivel(uri, token))
+
+        Assert.Contains("Existe um equipamento", tipos.ValidarExclusãoTipoCombustivel("V4211", ""))
+    End Sub
+End Class
