@@ -32,4 +32,13 @@ Public Class ClienteApiTests
 
         Assert.Contains("Existe um equipamento", tipos.ValidarExclusãoTipoCombustivel("V4211", ""))
     End Sub
+
+    ''' <summary>A work read by its key comes back with its row, in the one table the route answers.</summary>
+    <Fact>
+    Public Sub ObraPelaChaveVemComoTabela()
+        api.Executar("INSERT INTO Obras (Empresa_obr, Cod_obr, Descr_obr) VALUES (30210, 'G4212', 'Obra 87120')")
+        Dim obras = Cliente(Function(uri, token) New Global.UAUApi.Client.wsObras.wsObras(uri, token))
+
+        Assert.Equal({"Obra 87120"}, obras.ConsultarObraPorChave(30210, "G4212").Tables(0).Rows.Cast(Of DataRow)().Select(Function(l) CStr(l("Descr_obr"))))
+    End Sub
 End Class

@@ -24,7 +24,9 @@ Namespace wsObras
                 ' Any status other than 200 is raised as an exception; a DataSet is returned only
                 ' on success.
                 If restResponse.StatusCode = HttpStatusCode.OK Then
-                    Return Models.JsonConvertCustom.DeserializeDataSet(restResponse.Content)
+                    Dim ds As New DataSet
+                    ds.Tables.Add(Models.JsonConvertCustom.DeserializeDataTable(restResponse.Content))
+                    Return ds
                 Else
                     Throw WebApiException.CriarException(restResponse)
                 End If
