@@ -41,4 +41,16 @@ Public Class ClienteApiTests
 
         Assert.Equal({"Obra 87120"}, obras.ConsultarObraPorChave(30210, "G4212").Tables(0).Rows.Cast(Of DataRow)().Select(Function(l) CStr(l("Descr_obr"))))
     End Sub
+
+    ''' <summary>A budget's service line read by its key, and by its external code, comes back with its row, in the one table the route answers.</summary>
+    <Fact>
+    Public Sub ServicoDoOrcamentoPelaChaveVemComoTabela()
+        api.Executar("INSERT INTO Planilha (Empresa_pla, Obra_pla, NumOrca_pla, Serv_pla, Item_pla, Qdade_pla, Descr_pla, CodExternoInteg_pla) VALUES (30211, 'G4213', 1, 'S1', '01', 7, 'Alvenaria 87130', 'X87130')")
+        Dim orcamento = Cliente(Function(uri, token) New Global.UAUApi.Client.wsModeloVenda.wsOrcamento(uri, token))
+        Dim descricao = Function(ds As DataSet) CStr(ds.Tables(0).Rows(0)("Descr_pla"))
+
+        Assert.Equal("Alvenaria 87130", descricao(orcamento.ConsultarServicoOrcamentoPorChave(30211, "G4213", 1, "01", "S1")))
+        orcamento = Cliente(Function(uri, token) New Global.UAUApi.Client.wsModeloVenda.wsOrcamento(uri, token))
+        Assert.Equal("Alvenaria 87130", descricao(orcamento.ConsultarServicoOrcamentoPorChave(30211, "G4213", 1, "01", "S1", "X87130")))
+    End Sub
 End Class

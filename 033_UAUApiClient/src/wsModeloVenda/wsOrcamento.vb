@@ -34,7 +34,9 @@ Namespace wsModeloVenda
                 ' Only 200 is success; any other status, even another 2xx, becomes an exception
                 ' built from the response.
                 If restResponse.StatusCode = HttpStatusCode.OK Then
-                    Return Models.JsonConvertCustom.DeserializeDataSet(restResponse.Content)
+                    Dim ds As New DataSet
+                    ds.Tables.Add(Models.JsonConvertCustom.DeserializeDataTable(restResponse.Content))
+                    Return ds
                 Else
                     Throw WebApiException.CriarException(restResponse)
                 End If
@@ -61,7 +63,9 @@ Namespace wsModeloVenda
                 MyBase.AddJsonBody(jsonRequest)
                 restResponse = Req.Execute(Me)
                 If restResponse.StatusCode = HttpStatusCode.OK Then
-                    Return Models.JsonConvertCustom.DeserializeDataSet(restResponse.Content)
+                    Dim ds As New DataSet
+                    ds.Tables.Add(Models.JsonConvertCustom.DeserializeDataTable(restResponse.Content))
+                    Return ds
                 Else
                     Throw WebApiException.CriarException(restResponse)
                 End If
