@@ -53,4 +53,20 @@ Public Class ClienteApiTests
         orcamento = Cliente(Function(uri, token) New Global.UAUApi.Client.wsModeloVenda.wsOrcamento(uri, token))
         Assert.Equal("Alvenaria 87130", descricao(orcamento.ConsultarServicoOrcamentoPorChave(30211, "G4213", 1, "01", "S1", "X87130")))
     End Sub
+
+    ''' <summary>The mobile dashboard's cards, asked through the client, hold the supplier's cash card of the work.</summary>
+    <Fact>
+    Public Sub CardsDoDashboardMobileChegamNaRota()
+        api.Executar("INSERT INTO Empresas (Codigo_emp, Desc_emp) VALUES (30145, 'Empresa 30145')")
+        api.Executar("INSERT INTO Obras (Empresa_obr, Cod_obr, Descr_obr) VALUES (30145, 'CL145', 'Galpao 86145')")
+        api.Executar("INSERT INTO Pessoas (Cod_pes, Nome_pes) VALUES (86145, 'Fornecedor 86145')")
+        api.Executar("INSERT INTO InsumosGeral (Cod_ins, Descr_ins) VALUES ('CL86145', 'Cimento 86145')")
+        api.Postar("CaixaObra/GravarLancamentoCaixaObra", "{""CodigoPessoa"":86145,""CodigoEmpresa"":30145,""CodigoObra"":""CL145"",""CodigoInsumo"":""CL86145"",""Usuario"":""ROOT""," &
+            """Tipo"":""C"",""Quantidade"":2,""Preco"":50,""DataPagamento"":""" & Date.Today.ToString("yyyy-MM-dd") & """}")
+        Dim dashboard = Cliente(Function(uri, token) New Global.UAUApi.Client.WsDashboardMobile.WsDashboardMobile(uri, token))
+
+        Dim cards = Newtonsoft.Json.Linq.JObject.Parse(dashboard.BuscarCardsDashboard(30145, "CL145", 86145))
+
+        Assert.Equal(100D, cards("CaixaObra").Value(Of Decimal)("Saldo"))
+    End Sub
 End Class

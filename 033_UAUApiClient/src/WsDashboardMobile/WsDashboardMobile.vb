@@ -28,7 +28,7 @@ Namespace WsDashboardMobile
                 Dim req_model As New DashboardInfoRequest With {.Empresa = empresa,
                     .Obra = obra,
                     .Fornecedor = fornecedor}
-                Resource = "DashboardMobile\BuscarCards"
+                Resource = "DashboardMobile\BuscarCardsDashboard"
                 AddJsonBody(req_model)
                 _Response = req.Execute(Me)
 
