@@ -69,4 +69,14 @@ Public Class ClienteApiTests
 
         Assert.Equal(100D, cards("CaixaObra").Value(Of Decimal)("Saldo"))
     End Sub
+
+    ''' <summary>The equipment category's deletion check reaches its route (written with "ã") and answers why a category in use stays.</summary>
+    <Fact>
+    Public Sub ValidarExclusaoCategoriaEquipamentoChegaNaRota()
+        api.Permitir("PTCATEGORIAEQUIPAMENTO")
+        api.Executar("INSERT INTO Equipamento (NumPat_Equ, TipoControle_Equ, CodCatEqu_Equ) VALUES (86146, 0, 86146)")
+        Dim categorias = Cliente(Function(uri, token) New Global.UAUApi.Client.wsCategoriaEquipamento.wsCategoriaEquipamento(uri, token))
+
+        Assert.Contains("Existe um equipamento", categorias.ValidarExclusãoDados("86146", ""))
+    End Sub
 End Class

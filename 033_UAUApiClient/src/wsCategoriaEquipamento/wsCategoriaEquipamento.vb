@@ -144,9 +144,7 @@ Public Class wsCategoriaEquipamento
     Public Function ValidarExclusãoDados(Codigo As String, usuarioLogado As String) As String
         Dim resp As RestResponse = Nothing
         Try
-            ' The route is spelled without the accent that the method name carries. Renaming the
-            ' method does not change the endpoint.
-            Resource = "CategoriaEquipamento\ValidarExclusaoDados"
+            Resource = "CategoriaEquipamento\ValidarExclusãoDados"
 
             Dim Request As New Models.CategoriaEquipamento.ValidarExclusaoDadosRequest
             Request.codigo = Codigo
