@@ -79,4 +79,14 @@ Public Class ClienteApiTests
 
         Assert.Contains("Existe um equipamento", categorias.ValidarExclusãoDados("86146", ""))
     End Sub
+
+    ''' <summary>The equipment colour's deletion check reaches its route (written with "ã") and answers why a colour in use stays.</summary>
+    <Fact>
+    Public Sub ValidarExclusaoCorEquipamentoChegaNaRota()
+        api.Permitir("PTCOREQUIPAMENTO")
+        api.Executar("INSERT INTO Equipamento (NumPat_Equ, TipoControle_Equ, CodCorEqu_Equ) VALUES (86147, 0, 86147)")
+        Dim cores = Cliente(Function(uri, token) New Global.UAUApi.Client.wsCorEquipamento.wsCorEquipamento(uri, token))
+
+        Assert.Contains("Existe um equipamento", cores.ValidarExclusãoDados("86147", ""))
+    End Sub
 End Class

@@ -234,9 +234,7 @@ Namespace wsCorEquipamento
 
             Try
 
-                ' The route has no accent although the method name has one. Keep this spelling if
-                ' the method is renamed.
-                Me.Resource = "CorEquipamento\ValidarExclusaoDados"
+                Me.Resource = "CorEquipamento\ValidarExclusãoDados"
 
                 Dim dt As New ValidarExclusaoDadosRequest
 
