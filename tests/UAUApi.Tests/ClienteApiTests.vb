@@ -89,4 +89,19 @@ Public Class ClienteApiTests
 
         Assert.Contains("Existe um equipamento", cores.ValidarExclusãoDados("86147", ""))
     End Sub
+
+    ''' <summary>An input put into a composition through the client, then altered through it, keeps the coefficient and price last sent.</summary>
+    <Fact>
+    Public Sub InsumoDaComposicaoInseridoEAlteradoPeloCliente()
+        api.Executar("INSERT INTO Composicoes (Cod_comp, Descr_comp, Unid_comp, Status_comp) VALUES ('C86148', 'Alvenaria 86148', 'M2', 0)")
+        api.Executar("INSERT INTO InsumosGeral (Cod_ins, Descr_ins) VALUES ('I86148', 'Tijolo 86148')")
+        api.Executar("INSERT INTO UnidInsumoGeral (CodIns_UnIns, CodUn_UnIns, Padrao_UnIns) VALUES ('I86148', 'MIL', 1)")
+        Dim composicoes = Function() Cliente(Function(uri, token) New Global.UAUApi.Client.wsComposicoes.wsComposicoes(uri, token))
+        Dim valor = Function(coluna As String) Convert.ToString(api.Executar($"SELECT CAST({coluna} AS FLOAT) FROM CompInsGeral WHERE Comp_cins = 'C86148' AND Ins_cins = 'I86148'"), Globalization.CultureInfo.InvariantCulture)
+
+        composicoes().InserirInsumoComposicoesGeral("C86148", "I86148", 0, 0.035, 420)
+        composicoes().AlterarInsumoComposicoesGeral("C86148", "I86148", 0.5, 32)
+
+        Assert.Equal("0.5 32", valor("Coef_cins") & " " & valor("Preco_cins"))
+    End Sub
 End Class

@@ -123,7 +123,7 @@ Namespace wsComposicoes
             Dim response As RestResponse = Nothing
             Try
 
-                MyBase.Resource = "Composicoes\GravarCompInsGeral"
+                MyBase.Resource = "Composicoes\InserirInsumoComposicoesGeral"
 
                 Dim objReq As New Composicoes.InsumoComposicaoGeralRequest
 
@@ -200,7 +200,7 @@ Namespace wsComposicoes
             Dim response As RestResponse = Nothing
             Try
 
-                MyBase.Resource = "Composicoes\AlterarCompInsGeral"
+                MyBase.Resource = "Composicoes\AlterarInsumoComposicoesGeral"
 
                 Dim objReq As New Composicoes.InsumoComposicaoGeralRequest
 
