@@ -104,4 +104,20 @@ Public Class ClienteApiTests
 
         Assert.Equal("0.5 32", valor("Coef_cins") & " " & valor("Preco_cins"))
     End Sub
+
+    ''' <summary>An input put into a heavy-work composition through the client, then altered through it, keeps the productive coefficient last sent.</summary>
+    <Fact>
+    Public Sub InsumoDaComposicaoPesadaInseridoEAlteradoPeloCliente()
+        api.Executar("INSERT INTO Composicoes (Cod_comp, Descr_comp, Unid_comp, Status_comp, CivilPes_comp) VALUES ('C86149', 'Escavacao 86149', 'M3', 0, 1)")
+        api.Executar("INSERT INTO InsumosGeral (Cod_ins, Descr_ins, Tipo_ins, Encargo_ins) VALUES ('I86149', 'Caminhao 86149', 5, 0)")
+        api.Executar("INSERT INTO UnidInsumoGeral (CodIns_UnIns, CodUn_UnIns, Padrao_UnIns) VALUES ('I86149', 'H', 1)")
+        Dim composicoes = Function() Cliente(Function(uri, token) New Global.UAUApi.Client.wsComposicoes.wsComposicoes(uri, token))
+        Dim valores = Function() String.Join(" ", From coluna In {"CoefProd_cins", "CoefImProd_cins", "DMT_cins"}
+                                                   Select Convert.ToString(api.Executar($"SELECT CAST({coluna} AS FLOAT) FROM CompInsGeral WHERE Comp_cins = 'C86149' AND Ins_cins = 'I86149'"), Globalization.CultureInfo.InvariantCulture))
+
+        composicoes().InserirInsumoComposicoesGeralPesada("C86149", "I86149", 0, 1, 250, 0.5, 0.2, 5)
+        composicoes().AlterarInsumoComposicoesGeralPesada("C86149", "I86149", 1, 250, 0.7, 0.2, 5)
+
+        Assert.Equal("0.7 0.2 5", valores())
+    End Sub
 End Class

@@ -160,7 +160,7 @@ Namespace wsComposicoes
             Dim response As RestResponse = Nothing
             Try
 
-                MyBase.Resource = "Composicoes\GravarCompInsGeralPesada"
+                MyBase.Resource = "Composicoes\InserirInsumoComposicoesGeralPesada"
 
                 Dim objReq As New Composicoes.InsumoComposicaoGeralPesadaRequest
 
@@ -239,7 +239,7 @@ Namespace wsComposicoes
             Dim response As RestResponse = Nothing
             Try
 
-                MyBase.Resource = "Composicoes\AlterarCompInsGeralPesada"
+                MyBase.Resource = "Composicoes\AlterarInsumoComposicoesGeralPesada"
 
                 Dim objReq As New Composicoes.InsumoComposicaoGeralPesadaRequest
 
