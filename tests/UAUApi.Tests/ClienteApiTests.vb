@@ -120,4 +120,13 @@ Public Class ClienteApiTests
 
         Assert.Equal("0.7 0.2 5", valores())
     End Sub
+
+    ''' <summary>A composition read by its code through the client comes back with its row, in the one table the route answers.</summary>
+    <Fact>
+    Public Sub ComposicaoPelaChaveVemComoTabela()
+        api.Executar("INSERT INTO Composicoes (Cod_comp, Descr_comp, Unid_comp, Status_comp) VALUES ('C86150', 'Laje 86150', 'M2', 0), ('C86151', 'Laje 86151', 'M2', 0)")
+        Dim composicoes = Cliente(Function(uri, token) New Global.UAUApi.Client.wsComposicoes.wsComposicoes(uri, token))
+
+        Assert.Equal({"Laje 86151"}, composicoes.ConsultarComposicoesPorChave("C86151").Tables(0).Rows.Cast(Of DataRow)().Select(Function(l) CStr(l("Descr_comp"))))
+    End Sub
 End Class

@@ -58,10 +58,17 @@ Namespace wsComposicoes
 
                 MyBase.Resource = "Composicoes\ConsultarComposicoesPorChave"
 
+                Dim objReq As New Composicoes.ComposicoesRequest
+
+                objReq.codigo = codigo
+
+                MyBase.AddJsonBody(objReq)
                 response = req.Execute(Me)
 
                 If response.StatusCode = Net.HttpStatusCode.OK Then
-                    Return JsonConvertCustom.DeserializeDataSet(response.Content)
+                    Dim ds As New Data.DataSet
+                    ds.Tables.Add(JsonConvertCustom.DeserializeDataTable(response.Content))
+                    Return ds
                 Else
                     Throw WebApiException.CriarException(response)
                 End If
