@@ -129,4 +129,19 @@ Public Class ClienteApiTests
 
         Assert.Equal({"Laje 86151"}, composicoes.ConsultarComposicoesPorChave("C86151").Tables(0).Rows.Cast(Of DataRow)().Select(Function(l) CStr(l("Descr_comp"))))
     End Sub
+
+    ''' <summary>A slip reprinted in the offline base, sent back through the client as the base's XML, is written with its new value.</summary>
+    <Fact>
+    Public Sub BoletoReimpressoOfflineChegaPeloCliente()
+        api.Executar("INSERT INTO Boleto (SeuNum_Bol, Banco_Bol, DataGera_Bol, DataEmis_Bol, ValDoc_Bol, DataVenc_Bol) VALUES (86180, 30180, '2024-01-05', '2024-01-05', 100, '2024-02-10')")
+        Dim carga As New Xml.XmlDocument
+        carga.LoadXml("<RetornoBoletoOffline><BoletosReimpressos><BoletoReimpresso><Banco>30180</Banco><SeuNumero>86180</SeuNumero><ValorBoleto>150.25</ValorBoleto>" &
+            "<DataVencimento>2024-03-10T00:00:00</DataVencimento><LinhaDigitavel>L86180</LinhaDigitavel><DataAlteracao>2024-03-01T00:00:00</DataAlteracao></BoletoReimpresso>" &
+            "</BoletosReimpressos><IdentificacaoBaseDeDados>BASE86180</IdentificacaoBaseDeDados></RetornoBoletoOffline>")
+        Dim boletos = Cliente(Function(uri, token) New Global.UAUApi.Client.wsBoletoOffline.wsBoletoOffline(uri, token))
+
+        boletos.AtualizaDadosBoletosReimpressos(carga)
+
+        Assert.Equal("150.25 L86180", api.Executar("SELECT CAST(ValDoc_Bol AS varchar) + ' ' + LinhaDigitavel_Bol FROM Boleto WHERE SeuNum_Bol = 86180 AND Banco_Bol = 30180"))
+    End Sub
 End Class

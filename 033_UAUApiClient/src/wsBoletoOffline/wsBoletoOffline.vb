@@ -22,6 +22,7 @@ Public Class wsBoletoOffline
             ' The node passed in must actually be an XmlDocument. Any other XmlNode, such as an
             ' XmlElement, makes this cast throw before any request is sent.
             request.cargade_boletos = CType(CargaDeBoletos, XmlDocument)
+            Me.JsonSerializer = NewtonsoftJsonSerializer.Default
             Me.AddJsonBody(request)
             response = Me.req.Execute(Me)
             If response.StatusCode = Net.HttpStatusCode.OK Then
