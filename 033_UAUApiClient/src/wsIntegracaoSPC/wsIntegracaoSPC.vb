@@ -205,6 +205,7 @@ Public Class wsIntegracaoSPC
             paramReq.tipo_ocorrencia = tipoOcorrencia
             paramReq.codigo_categoria = codigoCategoria
             paramReq.listaparcelastitular_selecionadas = ListaParcelasTitularSelecionadas
+            request.JsonSerializer = NewtonsoftJsonSerializer.Default
             request.AddJsonBody(paramReq)
 
             response = req.Execute(request)
