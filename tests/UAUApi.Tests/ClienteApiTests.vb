@@ -156,4 +156,17 @@ Public Class ClienteApiTests
 
         Assert.Contains("não está vinculada a uma configuração", resultado.Mensagem)
     End Sub
+
+    ''' <summary>An SPC remittance the route refuses comes back through the client as not done, with the route's reason.</summary>
+    <Fact>
+    Public Sub RemessaSPCRecusadaVoltaSemSucessoPeloCliente()
+        Dim parcela As New Global.UAUApi.Models.IntegracaoSPC.ParcelasTitularSelecionadas With {
+            .Empresa = 30152, .Obra = "S4020", .NumVen = 86200, .TipoPar = "P", .numParc = 1, .NumParcGer = 1, .ValParc = 1000, .CodPes = 86200, .DataVenc = #2024-01-10#}
+        Dim spc = Cliente(Function(uri, token) New Global.UAUApi.Client.wsIntegracaoSPC.wsIntegracaoSPC(uri, token))
+
+        Dim resultado = spc.EnviarRemessaSPC("I"c, "API", 0, "", 0, "", 0, 0, "", {parcela})
+
+        Assert.False(resultado.Sucesso)
+        Assert.EndsWith("A empresa da parcela não está vinculada a uma configuração!", resultado.Mensagem)
+    End Sub
 End Class

@@ -209,9 +209,11 @@ Public Class wsIntegracaoSPC
             request.AddJsonBody(paramReq)
 
             response = req.Execute(request)
-            ' The status code is not tested here. Both it and the response go to
-            ' CriarResultadoExecucao, which decides whether a non-200 reply throws or comes back
-            ' as a ResultadoExecucao.
+            ' The route answers 200 with its ResultadoExecucao, which tells whether the remittance was
+            ' sent; any other reply goes to CriarResultadoExecucao, which throws on 500.
+            If response.StatusCode = Net.HttpStatusCode.OK Then
+                Return JsonConvert.DeserializeObject(Of Models.ResultadoExecucao)(response.Content)
+            End If
             Return WebApiException.CriarResultadoExecucao(response.StatusCode, response)
         Catch ex As Exception
             Throw
