@@ -169,4 +169,18 @@ Public Class ClienteApiTests
         Assert.False(resultado.Sucesso)
         Assert.EndsWith("A empresa da parcela não está vinculada a uma configuração!", resultado.Mensagem)
     End Sub
+
+    ''' <summary>A pendency the route refuses for want of its message comes back through the client as not made, with the route's reason.</summary>
+    <Fact>
+    Public Sub PendenciaRecusadaVoltaSemSucessoPeloCliente()
+        api.Permitir("GEPENDEN")
+        api.Executar("INSERT INTO Usuarios (Login_usr, Nome_usr, RepresentaGrupo_usr, RepresentaDepartamento_usr) VALUES ('P86210', 'Destino 86210', 0, 0)")
+        Dim atendimento = Cliente(Function(uri, token) New Global.UAUApi.Client.wsAtendimento.WsAtendimento(uri, token))
+
+        Dim resultado = atendimento.GerarPendencia("P86210", #2026-05-20#, #2026-05-18#, #2026-05-18 8:30:00 AM#, "", False, False, False, "")
+
+        Assert.False(resultado.Sucesso)
+        Assert.Equal("É obrigatório informar o parâmetro mensagem.", resultado.Mensagem)
+        Assert.Equal(0L, CLng(api.Executar("SELECT COUNT(*) FROM Pendencia WHERE QuemR_Pen = 'P86210'")))
+    End Sub
 End Class

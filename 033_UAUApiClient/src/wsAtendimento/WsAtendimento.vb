@@ -978,8 +978,11 @@ Namespace wsAtendimento
                 Me.AddJsonBody(argRequest)
 
                 response = req.Execute(Me)
-                ' No status branch here. The result carries whatever CriarResultadoExecucao makes
-                ' of the response.
+                ' The route answers 200 with its ResultadoExecucao, which tells whether the pendency was
+                ' made; its refusals in plain text (400) go to CriarResultadoExecucao.
+                If response.StatusCode = Net.HttpStatusCode.OK Then
+                    Return JsonConvert.DeserializeObject(Of ResultadoExecucao)(response.Content)
+                End If
                 Return WebApiException.CriarResultadoExecucao(response.StatusCode, response)
             Catch ex As Exception
                 Throw
