@@ -183,4 +183,13 @@ Public Class ClienteApiTests
         Assert.Equal("É obrigatório informar o parâmetro mensagem.", resultado.Mensagem)
         Assert.Equal(0L, CLng(api.Executar("SELECT COUNT(*) FROM Pendencia WHERE QuemR_Pen = 'P86210'")))
     End Sub
+
+    ''' <summary>A file of the attachment folder read through the client as base64 decodes to its text.</summary>
+    <Fact>
+    Public Sub ArquivoEmBase64PeloCliente()
+        IO.File.WriteAllText(api.PastaDeAnexos() & "\r86220.txt", "planta 86220")
+        Dim anexos = Cliente(Function(uri, token) New Global.UAUApi.Client.wsAnexo.Anexo(uri, token))
+
+        Assert.Equal("planta 86220", Text.Encoding.UTF8.GetString(Convert.FromBase64String(anexos.RetornaArquivoEmBytesBase64("r86220.txt"))))
+    End Sub
 End Class

@@ -625,8 +625,8 @@ Namespace wsAnexo
         End Function
 
         ''' <summary>
-        ''' Reuses RetornaArquivoEmBytesRequest, but returns the raw body instead of decoding it to
-        ''' bytes as RetornaArquivoEmBytes does.
+        ''' Reuses RetornaArquivoEmBytesRequest, but returns the file's base64 text instead of decoding
+        ''' it to bytes as RetornaArquivoEmBytes does.
         ''' </summary>
         Public Function RetornaArquivoEmBytesBase64(nomeArquivo As String) As String
             Dim response As RestResponse = Nothing
@@ -643,7 +643,7 @@ Namespace wsAnexo
                 Dim retorno As String
 
                 If response.StatusCode = Net.HttpStatusCode.OK Then
-                    retorno = response.Content
+                    retorno = JsonConvert.DeserializeObject(Of String)(response.Content)
                 Else
                     Throw WebApiException.CriarException(response)
                 End If
