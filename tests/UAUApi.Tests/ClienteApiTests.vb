@@ -192,4 +192,14 @@ Public Class ClienteApiTests
 
         Assert.Equal("planta 86220", Text.Encoding.UTF8.GetString(Convert.FromBase64String(anexos.RetornaArquivoEmBytesBase64("r86220.txt"))))
     End Sub
+
+    ''' <summary>A composition put in through the client reaches its route, which reads what was sent and refuses a cost type other than D or I, instead of the site's not-found page.</summary>
+    <Fact>
+    Public Sub InserirComposicaoChegaNaRota()
+        Dim composicoes = Cliente(Function(uri, token) New Global.UAUApi.Client.wsComposicoes.wsComposicoes(uri, token))
+
+        Dim erro = Assert.Throws(Of Global.UAUApi.Client.WebApiException)(Sub() composicoes.InserirComposicoes("C86161", "Piso 86161", "M2", 1, "U", 0, "", "", "ROOT"))
+
+        Assert.Contains("O tipo de custo deve ser D - Direto ou I - Indireto.", erro.Message)
+    End Sub
 End Class

@@ -81,15 +81,14 @@ Namespace wsComposicoes
         End Function
 
         ''' <summary>
-        ''' The endpoint name is GravarComposicoes, and the result comes back as a DataSet rather
-        ''' than a plain status.
+        ''' The result comes back as a DataSet rather than a plain status.
         ''' </summary>
         Public Function InserirComposicoes(ByVal codigo As String, ByVal descricao As String, ByVal unidade As String, ByVal prodEquipe As Integer, ByVal tipoCusto As String, ByVal civilPes As Byte, ByVal categoria As String, ByVal cap As String, ByVal usuario As String) As Data.DataSet
 
             Dim response As RestResponse = Nothing
             Try
 
-                MyBase.Resource = "Composicoes\GravarComposicoes"
+                MyBase.Resource = "Composicoes\InserirComposicoes"
 
                 Dim objReq As New Composicoes.ComposicoesRequest
 
