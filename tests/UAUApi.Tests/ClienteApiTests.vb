@@ -202,4 +202,41 @@ Public Class ClienteApiTests
 
         Assert.Contains("O tipo de custo deve ser D - Direto ou I - Indireto.", erro.Message)
     End Sub
+
+    ''' <summary>A maintenance item with a service linked to it, checked for deletion through the client, comes back as refused, with the route's reason.</summary>
+    <Fact>
+    Public Sub ExclusaoDeItemDaManutencaoRecusadaVoltaSemSucessoPeloCliente()
+        api.Executar("INSERT INTO ItensManut (NumMnt_ItensMnt, NumPat_ItensMnt, Num_ItensMnt, CodIns_ItensMnt) VALUES (1, 87101, 1, 'I87101')")
+        api.Executar("INSERT INTO ServItemManut (CodPes_ServMnt, NumItem_ServMnt, NumMnt_ServMnt, NumPat_ServMnt) VALUES (87101, 1, 1, 87101)")
+        Dim manutencao = Cliente(Function(uri, token) New Global.UAUApi.Client.wsManutencaoPatrimonio.wsManutencaoPatrimonio(uri, token))
+
+        Dim resultado = manutencao.ValidarExclusaoItemManutencao(New Global.UAUApi.Models.ManutencaoPatrimonio.ItensManut With {.num_itensmnt = 1, .nummnt_itensmnt = 1, .numpat_itensmnt = 87101, .codins_itensmnt = "I87101"})
+
+        Assert.False(resultado.Sucesso)
+        Assert.Contains("serviço(s) vinculado(s)", resultado.Mensagem)
+    End Sub
+
+    ''' <summary>A maintenance concluded through the client while its programmed revision has no return odometer comes back as refused, and stays open.</summary>
+    <Fact>
+    Public Sub ManutencaoConcluidaRecusadaVoltaSemSucessoPeloCliente()
+        For Each comando In {
+            "INSERT INTO InsumosGeral (Cod_ins, Descr_ins) VALUES ('I87102', 'Oleo 87102')",
+            "INSERT INTO UnidInsumoGeral (CodIns_UnIns, CodUn_UnIns, Padrao_UnIns) VALUES ('I87102', 'L', 1)",
+            "INSERT INTO RevisaoGeral (Codigo_RevGer, Descricao_RevGer) VALUES (87102, 'Troca de oleo 87102')",
+            "INSERT INTO Patrimonio (Num_Pat, Empresa_Pat, Obra_Pat, CodIns_Pat, CodPat_Pat, Status_Pat) VALUES (87102, 30202, 'M4210', 'I87102', 'CAM-87102', 6)",
+            "INSERT INTO Equipamento (NumPat_Equ, Placa_Equ) VALUES (87102, 'ABC4210')",
+            "INSERT INTO RevisaoProgramada (NumPat_RevProg, CodRevPat_RevProg, Num_RevProg, Programacao_RevProg, Status_RevProg, HodometroRetorno_RevProg, DataAlt_RevProg, UsrAlt_RevProg) VALUES (87102, 87102, 1, 0, 3, NULL, '2024-05-02', 'ANA')",
+            "INSERT INTO Manutencao (NumPat_Mnt, Num_Mnt, Empresa_Mnt, Obra_Mnt, UsrCad_Mnt, DataCad_Mnt, Status_Mnt, Obs_Mnt) VALUES (87102, 1, 30202, 'M4210', 'ANA', '2024-05-02', 1, 'Revisao 87102')",
+            "INSERT INTO ItensManut (NumMnt_ItensMnt, NumPat_ItensMnt, Num_ItensMnt, CodIns_ItensMnt, Qtde_ItensMnt, CodRevGer_ItensMnt, NumRevProg_ItensMnt, NumPatRevProg_ItensMnt) VALUES (1, 87102, 1, 'I87102', 1, 87102, 1, 87102)"}
+            api.Executar(comando)
+        Next
+        Dim manutencao = Cliente(Function(uri, token) New Global.UAUApi.Client.wsManutencaoPatrimonio.wsManutencaoPatrimonio(uri, token))
+
+        Dim resultado = manutencao.GravarManutencaoPatrimonio(New Global.UAUApi.Models.ManutencaoPatrimonio.Manutencao With {.Num_Mnt = 1, .NumPat_Mnt = 87102, .Empresa_Mnt = 30202, .Obra_Mnt = "M4210",
+            .UsrCad_Mnt = "ANA", .DataCad_Mnt = #2024-05-02#, .DataAprov_mnt = #2024-05-04#, .DataReceb_Mnt = #2024-05-04#, .Status_Mnt = 2, .Obs_Mnt = "Revisao 87102"})
+
+        Assert.False(resultado.Sucesso)
+        Assert.Contains("hodômetro de término", resultado.Mensagem)
+        Assert.Equal(1, CInt(api.Executar("SELECT Status_Mnt FROM Manutencao WHERE NumPat_Mnt = 87102 AND Num_Mnt = 1")))
+    End Sub
 End Class

@@ -6,9 +6,9 @@ Imports System.Data
 Namespace wsManutencaoPatrimonio
     ''' <summary>
     ''' Client for asset maintenance records. The queries and GravarItensManutencao raise
-    ''' WebApiException on any status other than 200. The delete, save and validate calls instead
-    ''' hand the status to WebApiException.CriarResultadoExecucao and return its ResultadoExecucao
-    ''' without checking the status here.
+    ''' WebApiException on any status other than 200. The save and validate calls read the
+    ''' ResultadoExecucao their routes answer with 200; they and the delete hand any other reply to
+    ''' WebApiException.CriarResultadoExecucao and return its ResultadoExecucao.
     ''' </summary>
     Public Class wsManutencaoPatrimonio
         Inherits UAUApiServRequest
@@ -107,9 +107,13 @@ Namespace wsManutencaoPatrimonio
                 MyBase.AddJsonBody(body1)
                 response = req.Execute(Me)
 
-                ' As with the delete, the outcome comes back through the result object, not
-                ' through a status check here.
-                objResult = WebApiException.CriarResultadoExecucao(response.StatusCode, response)
+                ' The route answers 200 with its ResultadoExecucao, which tells whether the maintenance
+                ' was saved; any other reply goes to CriarResultadoExecucao.
+                If response.StatusCode = HttpStatusCode.OK Then
+                    objResult = Newtonsoft.Json.JsonConvert.DeserializeObject(Of ResultadoExecucao)(response.Content)
+                Else
+                    objResult = WebApiException.CriarResultadoExecucao(response.StatusCode, response)
+                End If
             Catch ex As Exception
                 Throw
             End Try
@@ -182,9 +186,13 @@ Namespace wsManutencaoPatrimonio
                 body1.item_manutencao = ItemManutencao
                 MyBase.AddJsonBody(body1)
                 response = req.Execute(Me)
-                ' The validation outcome also returns through ResultadoExecucao; a non-200 status
-                ' is not raised in this method.
-                objResult = WebApiException.CriarResultadoExecucao(response.StatusCode, response)
+                ' The route answers 200 with its ResultadoExecucao, which tells whether the item may
+                ' be deleted; any other reply goes to CriarResultadoExecucao.
+                If response.StatusCode = HttpStatusCode.OK Then
+                    objResult = Newtonsoft.Json.JsonConvert.DeserializeObject(Of ResultadoExecucao)(response.Content)
+                Else
+                    objResult = WebApiException.CriarResultadoExecucao(response.StatusCode, response)
+                End If
             Catch ex As Exception
                 Throw
             End Try
