@@ -239,4 +239,21 @@ Public Class ClienteApiTests
         Assert.Contains("hodômetro de término", resultado.Mensagem)
         Assert.Equal(1, CInt(api.Executar("SELECT Status_Mnt FROM Manutencao WHERE NumPat_Mnt = 87102 AND Num_Mnt = 1")))
     End Sub
+
+    ''' <summary>A prospect that left a required field empty, validated through the client, comes back as refused, naming the field.</summary>
+    <Fact>
+    Public Sub ValidacaoCustomizadaDoProspectRecusadaVoltaSemSucessoPeloCliente()
+        api.Executar("INSERT INTO Prospect (Num_ppt, Nome_ppt, Tipo_ppt, DataCad_ppt, UsrCad_ppt, Email_ppt) VALUES (87103, 'Construtora 87103', 1, '2024-05-02', 'ANA', NULL)")
+        api.Executar("INSERT INTO CampoObrigatorio (Processo_CampoObrig, Tabela_CampoObrig, Campo_CampoObrig, DescricaoCampo_CampoObrig) VALUES (2, 'Prospect', 'Email_ppt', 'E-mail')")
+        Try
+            Dim prospects = Cliente(Function(uri, token) New Global.UAUApi.Client.wsProspect.Prospect(uri, token))
+
+            Dim resultado = prospects.GerenciarValidacoesCustomizadas(87103)
+
+            Assert.False(resultado.Sucesso)
+            Assert.Equal("Dados do prospect" & vbCrLf & "O campo 'E-mail' deve ser preenchido", resultado.Mensagem)
+        Finally
+            api.Executar("DELETE FROM CampoObrigatorio WHERE Processo_CampoObrig = 2 AND Tabela_CampoObrig = 'Prospect' AND Campo_CampoObrig = 'Email_ppt'")
+        End Try
+    End Sub
 End Class

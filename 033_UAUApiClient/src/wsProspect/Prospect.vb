@@ -2481,9 +2481,11 @@ Public Class Prospect
             Me.AddJsonBody(request)
 
             response = req.Execute(Me)
-            ' This method never raises on a non-200 status. Every status and response is turned
-            ' into a ResultadoExecucao, so callers must check the returned result to learn whether
-            ' the validations failed.
+            ' The route answers 200 with its ResultadoExecucao, which tells whether the prospect passed
+            ' the validations; any other reply goes to CriarResultadoExecucao.
+            If response.StatusCode = Net.HttpStatusCode.OK Then
+                Return JsonConvert.DeserializeObject(Of UAUApi.Models.ResultadoExecucao)(response.Content)
+            End If
             Return WebApiException.CriarResultadoExecucao(response.StatusCode, response)
 
         Catch ex As Exception
