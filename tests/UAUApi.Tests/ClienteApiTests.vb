@@ -256,4 +256,21 @@ Public Class ClienteApiTests
             api.Executar("DELETE FROM CampoObrigatorio WHERE Processo_CampoObrig = 2 AND Tabela_CampoObrig = 'Prospect' AND Campo_CampoObrig = 'Email_ppt'")
         End Try
     End Sub
+
+    ''' <summary>A general revision with items, deleted through the client, comes back as refused, and the revision stays.</summary>
+    <Fact>
+    Public Sub ExclusaoDeRevisaoGeralRecusadaVoltaSemSucessoPeloCliente()
+        api.Executar("INSERT INTO InsumosGeral (Cod_ins, Descr_ins) VALUES ('O87104', 'Oleo 87104')")
+        api.Executar("INSERT INTO Unidade (Cod_Un, Descricao_Un) VALUES ('P4210', 'Peca')")
+        api.Executar("INSERT INTO SubGrupoPatrimonio (Codigo_SubGrPat, Descricao_SubGrPat) VALUES (87104, 'Motores 87104')")
+        api.Executar("INSERT INTO RevisaoGeral (Codigo_RevGer, Descricao_RevGer) VALUES (87104, 'Revisao 87104')")
+        api.Executar("INSERT INTO ItensRevisaoGeral (Codigo_ItemRevGer, CodRevGer_ItemRevGer, CodIns_ItemRevGer, Quantidade_ItemRevGer, CodUn_ItemRevGer, CodSubGrPat_ItemRevGer) VALUES (1, 87104, 'O87104', 1, 'P4210', 87104)")
+        Dim revisoes = Cliente(Function(uri, token) New Global.UAUApi.Client.wsRevisaoGeral.wsRevisaoGeral(uri, token))
+
+        Dim resultado = revisoes.ExcluirRevisao(87104)
+
+        Assert.False(resultado.Sucesso)
+        Assert.Contains("possui itens cadastrados", resultado.Mensagem)
+        Assert.Equal(1, CInt(api.Executar("SELECT COUNT(*) FROM RevisaoGeral WHERE Codigo_RevGer = 87104")))
+    End Sub
 End Class

@@ -47,8 +47,8 @@ Public Class wsRevisaoGeral
 #Region "Excluir Revisao"
 
     ''' <summary>
-    ''' The status is not tested here. The status and response go to CriarResultadoExecucao, which
-    ''' builds the returned result.
+    ''' The route answers 200 with its ResultadoExecucao, which tells whether the revision was
+    ''' deleted; any other reply goes to CriarResultadoExecucao, which builds the returned result.
     ''' </summary>
     Public Function ExcluirRevisao(CodigoRevisao As Integer) As ResultadoExecucao
         Dim resp As RestResponse = Nothing
@@ -62,6 +62,9 @@ Public Class wsRevisaoGeral
             Me.AddJsonBody(requisicao)
             resp = req.Execute(Me)
 
+            If resp.StatusCode = Net.HttpStatusCode.OK Then
+                Return JsonConvert.DeserializeObject(Of ResultadoExecucao)(resp.Content)
+            End If
             Return WebApiException.CriarResultadoExecucao(resp.StatusCode, resp)
         Catch ex As Exception
             Throw
