@@ -273,4 +273,19 @@ Public Class ClienteApiTests
         Assert.Contains("possui itens cadastrados", resultado.Mensagem)
         Assert.Equal(1, CInt(api.Executar("SELECT COUNT(*) FROM RevisaoGeral WHERE Codigo_RevGer = 87104")))
     End Sub
+
+    ''' <summary>An asset's revision linked to a programmed revision, deleted through the client, comes back as refused, and the revision stays.</summary>
+    <Fact>
+    Public Sub ExclusaoDeRevisaoDoPatrimonioRecusadaVoltaSemSucessoPeloCliente()
+        api.Executar("INSERT INTO RevisaoGeral (Codigo_RevGer, Descricao_RevGer) VALUES (87105, 'Revisao 87105')")
+        api.Executar("INSERT INTO RevisaoPatrimonio (NumPat_RevPat, CodRevGer_RevPat) VALUES (87105, 87105)")
+        api.Executar("INSERT INTO RevisaoProgramada (NumPat_RevProg, CodRevPat_RevProg, Num_RevProg, Programacao_RevProg, Status_RevProg) VALUES (87105, 87105, 1, 0, 0)")
+        Dim revisoes = Cliente(Function(uri, token) New Global.UAUApi.Client.wsRevisaoPatrimonio.wsRevisaoPatrimonio(uri, token))
+
+        Dim resultado = revisoes.ExcluirDadosRevisaoPatrimonio(87105, 87105)
+
+        Assert.False(resultado.Sucesso)
+        Assert.Contains("vinculo com alguma revisão programada", resultado.Mensagem)
+        Assert.Equal(1, CInt(api.Executar("SELECT COUNT(*) FROM RevisaoPatrimonio WHERE NumPat_RevPat = 87105")))
+    End Sub
 End Class

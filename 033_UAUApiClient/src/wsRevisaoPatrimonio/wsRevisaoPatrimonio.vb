@@ -84,9 +84,9 @@ Namespace wsRevisaoPatrimonio
         End Function
 
         ''' <summary>
-        ''' This method does not check the status itself. The status code and the response go to
-        ''' CriarResultadoExecucao, and the caller gets back the ResultadoExecucao it builds, so the
-        ''' caller must inspect that result.
+        ''' The route answers 200 with its ResultadoExecucao, which tells whether the revision was
+        ''' deleted; any other reply goes to CriarResultadoExecucao. Either way the caller must
+        ''' inspect the returned result.
         ''' </summary>
         Public Function ExcluirDadosRevisaoPatrimonio(NumeroPatrimonio As Integer, CodigoRevisao As Integer) As ResultadoExecucao
             Dim response As RestResponse = Nothing
@@ -101,6 +101,9 @@ Namespace wsRevisaoPatrimonio
 
                 response = req.Execute(Me)
 
+                If response.StatusCode = HttpStatusCode.OK Then
+                    Return JsonConvert.DeserializeObject(Of ResultadoExecucao)(response.Content)
+                End If
                 Return WebApiException.CriarResultadoExecucao(response.StatusCode, response)
 
             Catch ex As Exception
