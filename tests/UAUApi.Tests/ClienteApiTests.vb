@@ -288,4 +288,31 @@ Public Class ClienteApiTests
         Assert.Contains("vinculo com alguma revisão programada", resultado.Mensagem)
         Assert.Equal(1, CInt(api.Executar("SELECT COUNT(*) FROM RevisaoPatrimonio WHERE NumPat_RevPat = 87105")))
     End Sub
+
+    ''' <summary>
+    ''' A programmed revision whose maintenance was generated (3) can't be deleted, generate again or have its items saved through
+    ''' the client, nor can a new one be saved approved (2) straight away: each comes back as refused, with the route's reason.
+    ''' </summary>
+    <Fact>
+    Public Sub RevisaoProgramadaRecusadaVoltaSemSucessoPeloCliente()
+        For Each comando In {
+            "INSERT INTO InsumosGeral (Cod_ins, Descr_ins) VALUES ('I87106', 'Caminhao 87106')",
+            "INSERT INTO RevisaoGeral (Codigo_RevGer, Descricao_RevGer) VALUES (87106, 'Troca de oleo 87106')",
+            "INSERT INTO Patrimonio (Num_Pat, Empresa_Pat, Obra_Pat, CodIns_Pat, CodPat_Pat, Status_Pat) VALUES (87106, 30206, '87106', 'I87106', 'CAM-87106', 0)",
+            "INSERT INTO Equipamento (NumPat_Equ, Placa_Equ) VALUES (87106, 'ABC4216')",
+            "INSERT INTO RevisaoProgramada (NumPat_RevProg, CodRevPat_RevProg, Num_RevProg, Programacao_RevProg, Status_RevProg) VALUES (87106, 87106, 1, 0, 3)"}
+            api.Executar(comando)
+        Next
+        Dim revisoes = Function() Cliente(Function(uri, token) New Global.UAUApi.Client.wsRevisaoProgramada.wsRevisaoProgramada(uri, token))
+        Dim revisao = Function(numero As Integer, status As Byte) New Global.UAUApi.Models.RevisaoProgramada.RevisaoProgramada With {
+            .numpat_revprog = 87106, .codrevpat_revprog = 87106, .num_revprog = numero, .status_revprog = status, .dataprevista_revprog = #2024-06-01#, .datainicio_revprog = #2024-06-01#, .dataalt_revprog = #2024-03-01#, .usralt_revprog = "ANA"}
+        Dim resumo = Function(r As Global.UAUApi.Models.ResultadoExecucao) $"{r.Sucesso} {r.Mensagem}"
+
+        Assert.Equal("False Essa revisão já deu origem a uma ou mais manutenções, portanto, não poderá ser excluída. Verifique!", resumo(revisoes().ExcluirRevisaoProgramada(revisao(1, 3))))
+        Assert.Equal("False A manutenção referente a esta revisão já foi gerada. Verifique!", resumo(revisoes().GerarManutencaoPatrimonio(1, 87106, 87106, "ANA")))
+        Assert.Equal("False Não é possível alterar ou inserir qualquer item desta revisão, pois a manutenção referente a mesma já foi gerada. Verifique!",
+                     resumo(revisoes().GravarItensRevisaoProgramada({}, 1, 87106, 87106)))
+        Assert.Equal("False O status da revisão deve ser primeiramente registrado como 'Agendada'. Verifique!", resumo(revisoes().GravarDadosRevisaoProgramada(revisao(0, 2), 0)))
+        Assert.Equal("1 3", CStr(api.Executar("SELECT CAST(COUNT(*) AS VARCHAR) + ' ' + CAST(MAX(Status_RevProg) AS VARCHAR) FROM RevisaoProgramada WHERE NumPat_RevProg = 87106")))
+    End Sub
 End Class

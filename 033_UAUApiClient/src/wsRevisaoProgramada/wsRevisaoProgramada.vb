@@ -164,8 +164,11 @@ Namespace wsRevisaoProgramada
 
                 response = req.Execute(Me)
 
-                ' This method never throws on a non-OK status. The outcome reaches the caller only
-                ' through the returned ResultadoExecucao.
+                ' The route answers 200 with its ResultadoExecucao, which tells whether the revision
+                ' was saved; any other reply goes to CriarResultadoExecucao.
+                If response.StatusCode = HttpStatusCode.OK Then
+                    Return JsonConvert.DeserializeObject(Of ResultadoExecucao)(response.Content)
+                End If
                 Return WebApiException.CriarResultadoExecucao(response.StatusCode, response)
 
             Catch ex As Exception
@@ -189,6 +192,9 @@ Namespace wsRevisaoProgramada
 
                 response = req.Execute(Me)
 
+                If response.StatusCode = HttpStatusCode.OK Then
+                    Return JsonConvert.DeserializeObject(Of ResultadoExecucao)(response.Content)
+                End If
                 Return WebApiException.CriarResultadoExecucao(response.StatusCode, response)
 
             Catch ex As Exception
@@ -218,7 +224,10 @@ Namespace wsRevisaoProgramada
                 response = req.Execute(Me)
 
                 ' As with the other write calls, the caller must check the returned
-                ' ResultadoExecucao, because this method throws on no status code.
+                ' ResultadoExecucao: the route answers 200 with it also when nothing is generated.
+                If response.StatusCode = HttpStatusCode.OK Then
+                    Return JsonConvert.DeserializeObject(Of ResultadoExecucao)(response.Content)
+                End If
                 Return WebApiException.CriarResultadoExecucao(response.StatusCode, response)
 
             Catch ex As Exception
@@ -245,6 +254,9 @@ Namespace wsRevisaoProgramada
 
                 response = req.Execute(Me)
 
+                If response.StatusCode = HttpStatusCode.OK Then
+                    Return JsonConvert.DeserializeObject(Of ResultadoExecucao)(response.Content)
+                End If
                 Return WebApiException.CriarResultadoExecucao(response.StatusCode, response)
 
             Catch ex As Exception
