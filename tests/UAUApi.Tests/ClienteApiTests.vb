@@ -145,18 +145,6 @@ Public Class ClienteApiTests
         Assert.Equal("150.25 L86180", api.Executar("SELECT CAST(ValDoc_Bol AS varchar) + ' ' + LinhaDigitavel_Bol FROM Boleto WHERE SeuNum_Bol = 86180 AND Banco_Bol = 30180"))
     End Sub
 
-    ''' <summary>An SPC remittance sent through the client reaches the route, which refuses an installment of a company no configuration holds.</summary>
-    <Fact>
-    Public Sub RemessaSPCChegaPeloCliente()
-        Dim parcela As New Global.UAUApi.Models.IntegracaoSPC.ParcelasTitularSelecionadas With {
-            .Empresa = 30151, .Obra = "S4019", .NumVen = 86190, .TipoPar = "P", .numParc = 1, .NumParcGer = 1, .ValParc = 1000, .CodPes = 86190, .DataVenc = #2024-01-10#}
-        Dim spc = Cliente(Function(uri, token) New Global.UAUApi.Client.wsIntegracaoSPC.wsIntegracaoSPC(uri, token))
-
-        Dim resultado = spc.EnviarRemessaSPC("I"c, "API", 0, "", 0, "", 0, 0, "", {parcela})
-
-        Assert.Contains("não está vinculada a uma configuração", resultado.Mensagem)
-    End Sub
-
     ''' <summary>An SPC remittance the route refuses comes back through the client as not done, with the route's reason.</summary>
     <Fact>
     Public Sub RemessaSPCRecusadaVoltaSemSucessoPeloCliente()
