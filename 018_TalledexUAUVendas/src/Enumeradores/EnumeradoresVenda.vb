@@ -72,6 +72,19 @@ Public Class EnumeradoresVenda
     End Enum
 
     ''' <summary>
+    ''' PixTransacaoCob.StatusPixCob_Ptc codes (036's EnBacen): 1 active, 2 received, 32 removed as
+    ''' the proposal was deleted (GerPropostaVenda.TransactionStatus.Cancelado). No stored code
+    ''' names a processed or a returned charge: 35 and 36 lie past EnBacen's 1 to 34.
+    ''' </summary>
+    Public Enum StatusPix
+        CRIADA = 1
+        PAGA = 2
+        CANCELADA = 32
+        PROCESSADA = 35
+        DEVOLVIDA = 36
+    End Enum
+
+    ''' <summary>
     ''' There are no XmlEnum attributes here, so XmlSerializer writes member names. Renaming a
     ''' member changes the serialized text even though its number, 0 to 11, stays the same.
     ''' </summary>

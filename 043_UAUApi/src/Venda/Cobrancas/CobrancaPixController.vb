@@ -180,7 +180,7 @@ Namespace Venda.Cobrancas
             res.AgruparParcelas = request.AgruparParcelas
             res.PadraoCobranca = request.PadraoCobranca
             ' This origin is what separates sale charges from proposal charges in the shared DTO.
-            res.OrigemCobranca = Talledex.UAU.Vendas.Enumeradores.EnumeradoresVenda.OrigemRecebimento.GerContasReceber
+            res.OrigemCobranca = Talledex.UAU.Vendas.Enumeradores.EnumeradoresVenda.OrigemRecebimento.Venda
             res.Parcelas = New List(Of DTOPedidoParcelaCobrancaPix)
             ' If Parcelas is Nothing, For Each throws, and the caller's Catch turns that into a
             ' ServerError response.
