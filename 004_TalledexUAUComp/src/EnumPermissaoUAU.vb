@@ -12,4 +12,7 @@ Public Enum EnumPermissaoUAU
     Autorizacao_Aprovacao = 64
     Coordenador = 128
     Executar = 256
+    InclusaoOuInativacao = 512
+    AderirRatearRenegociar = 1024
+    Conceder = 2048
 End Enum
