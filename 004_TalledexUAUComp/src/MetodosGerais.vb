@@ -713,8 +713,8 @@ Public Class MetodosGerais
     ''' <param name="Parametros">Parâmetros</param>
     ''' <returns>DataSet</returns>
     Public Shared Function RetornaDataSet(ByVal SQL As String, _
-                                          ByVal Parametros() As System.Data.Common.DbParameter, _
-                                          ByVal Tipo As System.Data.CommandType) As DataSet
+                                          Optional ByVal Parametros() As System.Data.Common.DbParameter = Nothing, _
+                                          Optional ByVal Tipo As System.Data.CommandType = CommandType.Text) As DataSet
         ' OleDb reaches SQL Server through a COM provider, which this platform lacks: Mono answers
         ' NotImplementedException, and an OleDb connection or command, once made, ends the process
         ' when it is finalized. The query runs on the data layer's connection instead. Mono's

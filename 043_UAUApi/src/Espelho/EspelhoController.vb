@@ -62,7 +62,7 @@ Namespace Espelho
                                                                 " WHERE Empresa_unid = " & request.empresa &
                                                                 " AND       Prod_unid = " & request.produto &
                                                                 " AND       Obra_unid = ?",
-                                                                New OleDbParameter() {New OleDbParameter("@obra", If(request.obra, ""))},
+                                                                New SqlClient.SqlParameter() {New SqlClient.SqlParameter("@obra", If(request.obra, ""))},
                                                                 CommandType.Text))
             Catch ex As Exception
                 Return ResponseHandler.ServerError(ex)
