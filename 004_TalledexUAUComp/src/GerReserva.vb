@@ -25,6 +25,8 @@ Public Class GerReserva
         Cancelado = 4
         AtivaConfirmada = 5
         FilaDeReserva = 6
+        Pendente = 7
+        Paga = 8
     End Enum
 #End Region
 

@@ -101,6 +101,11 @@ namespace SqlServerStandIn
                 {
                     tokens.Add(new SqlToken(TokenKind.Symbol, two)); i += 2; continue;
                 }
+                // SQL Server reads '< =', '> =' and '! =' (spaces between) as one operator.
+                if (c == '=' && tokens.Count > 0 && (tokens[tokens.Count - 1].IsSymbol("<") || tokens[tokens.Count - 1].IsSymbol(">") || tokens[tokens.Count - 1].IsSymbol("!")))
+                {
+                    tokens[tokens.Count - 1] = new SqlToken(TokenKind.Symbol, tokens[tokens.Count - 1].Text + "="); i++; continue;
+                }
                 tokens.Add(new SqlToken(TokenKind.Symbol, c.ToString()));
                 i++;
             }
