@@ -1,0 +1,27 @@
+<Collection("Api")>
+Public Class AcompanhamentoContratoVendaTests
+    Private ReadOnly api As ApiFixture
+
+    Public Sub New(api As ApiFixture)
+        Me.api = api
+    End Sub
+
+    ''' <summary>A follow-up of an approved sale contract, sent again with its number, is approved (1) with the period, plate and quantity sent.</summary>
+    <Fact>
+    Public Sub AcompanhamentoAprovadoComAQuantidadeMedida()
+        api.Permitir("OBMEDICAOVENDA")
+        api.Permitir("OBACOMPVENDA")
+        api.Executar("INSERT INTO Empresas (Codigo_emp, Desc_emp) VALUES (94, 'Concreteira 94')")
+        api.Executar("INSERT INTO Obras (Empresa_obr, Cod_obr, Descr_obr) VALUES (94, 'A9401', 'Usina 9401')")
+        api.Executar("INSERT INTO Pessoas (Cod_pes, Nome_pes) VALUES (94001, 'Construtora 94001')")
+        api.Executar("INSERT INTO ContratoVenda (Empresa_conv, Obra_conv, NumContrato_conv, CodCli_conv, Status_conv, AdmCarteira_conv, MunicipioPorAcomp_conv, DataInicio_conv, DataFim_conv) VALUES (94, 'A9401', 1, 94001, 1, 0, 0, '2026-01-01', '2026-12-31')")
+        api.Executar("INSERT INTO ProdutoContrato (Empresa_prdc, Obra_prdc, NumContrato_prdc, NumProd_prdc, VlrUnit_prdc) VALUES (94, 'A9401', 1, 9401, 300)")
+        api.Executar("INSERT INTO AcompContratoVenda (Empresa_acv, Obra_acv, NumContrato_acv, NumAcomp_acv, DataAcomp_acv, Aprovado_acv, ObraVenda_acv) VALUES (94, 'A9401', 1, 1, '2026-03-01', 0, 'A9401')")
+        api.Executar("INSERT INTO AcompProdContrato (Empresa_apc, Obra_apc, NumContrato_apc, NumProd_apc, NumAcomp_apc, QtdeAcomp_apc) VALUES (94, 'A9401', 1, 9401, 1, 5)")
+
+        api.Postar("AcompanhamentoContratoVenda/GravarAcompanhamento", "{""NumAcompanhamento"":1,""Empresa"":94,""Obra"":""A9401"",""NumContrato"":1,""Status"":1,""PeriodoInicio"":""2026-03-01"",""PeriodoFim"":""2026-03-31""," &
+            """ObservacaoParaEntrega"":""Portao 2"",""CaminhaoPlaca"":""ABC9401"",""UFPlaca"":""GO"",""ListaDeProdutos"":[{""NumeroProduto"":9401,""QtdAMedir"":8}]}")
+
+        Assert.Equal("1 ABC9401 8", api.Executar("SELECT CAST(Aprovado_acv AS VARCHAR) + ' ' + Placa_acv + ' ' + (SELECT CAST(CAST(QtdeAcomp_apc AS INT) AS VARCHAR) FROM AcompProdContrato WHERE Empresa_apc = 94) FROM AcompContratoVenda WHERE Empresa_acv = 94"))
+    End Sub
+End Class
