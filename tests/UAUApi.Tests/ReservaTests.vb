@@ -23,4 +23,22 @@ Public Class ReservaTests
         Assert.Equal("5 Ana 93001", api.Executar("SELECT CAST(Status_rsv AS VARCHAR) + ' ' + Cliente_rsv FROM Reserva WHERE Empresa_rsv = 93 AND NumProd_rsv = 9301"))
         Assert.Equal("Inclusão", api.Executar("SELECT Evento_ev FROM Eventos WHERE Objeto_ev = 'Reserva' AND Descricao_ev LIKE '%Empresa: 93; Produto: 9301;%'"))
     End Sub
+
+    ''' <summary>A reservation read by its number; another reservation of the unit is left out.</summary>
+    <Fact>
+    Public Sub ReservaPorCodigo()
+        api.Permitir("OBRESERVA")
+        api.Executar("INSERT INTO Reserva (Empresa_rsv, NumProd_rsv, NumPer_rsv, Num_rsv, Status_rsv, Data_rsv, Periodo_rsv, TempoIndet_rsv, Cliente_rsv) VALUES (93, 9302, 1, 1, 4, '2026-03-10', 60, 1, 'Bia 93021'), (93, 9302, 1, 2, 5, '2026-03-10', 60, 1, 'Caio 93022')")
+
+        Dim reservas = Newtonsoft.Json.Linq.JArray.Parse(api.Postar("Reserva/ConsultarReservaPorCodigo", "{""empresa"":93,""cod_produto"":9302,""cod_person"":1,""cod_reserva"":2}"))(0)("Reserva").Skip(1)
+        Assert.Equal({"2 Caio 93022"}, reservas.Select(Function(r) $"{r("Num_rsv")} {r("Cliente_rsv")}"))
+    End Sub
+
+    ''' <summary>The status of a unit, reserved (2).</summary>
+    <Fact>
+    Public Sub StatusDaUnidade()
+        api.Executar("INSERT INTO UnidadePer (Empresa_unid, Prod_unid, NumPer_unid, Obra_unid, Vendido_unid) VALUES (93, 9303, 1, 'R9301', 2)")
+
+        Assert.Equal("2", api.Postar("Reserva/ConsultarStatusUnidade", "{""empresa"":93,""cod_produto"":9303,""cod_person"":1}"))
+    End Sub
 End Class
