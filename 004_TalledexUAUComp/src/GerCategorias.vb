@@ -16,6 +16,7 @@ Public Class GerCategorias
         Todos = -1
         Geral = 0
         AcrescimoDesconto = 1
+        PLANO_DE_CONTAS_ANALÍTICO = 2
     End Enum
 
     ''' <summary>
