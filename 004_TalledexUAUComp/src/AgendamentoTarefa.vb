@@ -288,6 +288,14 @@ Public Class Enumeradores
     End Enum
 #End Region
 
+    ''' <summary>
+    ''' Origin of a file the mobile app sends that no stored origin (1 Local, 2 AWS S3, 3 OneDrive) holds: a Dropbox
+    ''' file is kept by the active storage integration (origin 99).
+    ''' </summary>
+    Public Enum OrigemAnexo
+        Dropbox = 4
+    End Enum
+
 #Region "TipoCategoria"
     ''' <summary>
     ''' Tipo do estágio automático do terreno (Tipo_EstGTerr / Tipo_EstTerr; 0 or less is none).

@@ -29,6 +29,7 @@ Public Class GerFVS
         SGQ
         AcompanhamentoContrato
         Planejamento
+        ServicosMobile
     End Enum
 
     Public Enum TipoConsultaFVS
@@ -218,7 +219,7 @@ Public Class GerFVS
         End Try
     End Sub
 
-    Private Sub AlterarEstagioFVS(estagioFvsServico As EstagioFVS, usuarioLogado As String)
+    Private Sub AlterarEstagioFVS(estagioFvsServico As EstagioFVS, usuarioLogado As String, regContServInfo As RegistroControleServicoInfo)
         Dim sqlString As New StringBuilder, listParam As New ListDictionary
         Try
             With listParam
@@ -229,6 +230,10 @@ Public Class GerFVS
                 End If
                 .Add(RegistroControleServico.Parameters.UsrAlt_ContServ, usuarioLogado)
                 .Add(RegistroControleServico.Parameters.DtAlt_ContServ, Today)
+                .Add(RegistroControleServico.Parameters.Num_ContServ, regContServInfo.Num_ContServ)
+                .Add(RegistroControleServico.Parameters.CodServico_ContServ, regContServInfo.CodServico_ContServ)
+                .Add(RegistroControleServico.Parameters.Emp_ContServ, regContServInfo.Emp_ContServ)
+                .Add(RegistroControleServico.Parameters.Obra_ContServ, regContServInfo.Obra_ContServ)
             End With
 
             With sqlString
@@ -359,7 +364,7 @@ Public Class GerFVS
                     resultado.ValorRetorno = regContServInfo.Num_ContServ
 
                     If alteraSomenteEstagioFVS Then
-                        AlterarEstagioFVS(regContServInfo.Aprovado_ContServ, usuarioLogado)
+                        AlterarEstagioFVS(regContServInfo.Aprovado_ContServ, usuarioLogado, regContServInfo)
                     Else
                         AlterarFVS(regContServInfo)
                     End If

@@ -21,6 +21,7 @@ Public Class GerFVSUnidadeEstrutura
         ''' </summary>
         Nivel = 0
         Item = 1
+        SGQ = 2
     End Enum
 
     ''' <summary>
