@@ -151,6 +151,8 @@ Public Module WebApiConfig
 
         RegisterApiInternal(config)
 
+        config.MessageHandlers.Add(New AutenticadorHandler())
+        config.Filters.Add(New GlobalFilter())
         config.Filters.Add(New SqlInjectionValidationFilter())
         config.Filters.Add(New Validation())
         config.DependencyResolver = New ServicesHandler(config.DependencyResolver)

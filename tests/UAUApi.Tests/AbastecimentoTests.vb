@@ -32,7 +32,7 @@ Public Class AbastecimentoTests
         api.Permitir("PTABASTECIMENTO")
         api.Executar("INSERT INTO Abastecimento (NumPatEqu_Abas, NumSeq_Abas, Qtde_Abas) VALUES (11000, 1, 10), (11000, 2, 20)")
 
-        Assert.Equal("true", api.Postar("Abastecimento/ExcluirAbastecimento", "{""codigo_equipamento"":11000,""numero_sequencia"":1,""usuario_logado"":""""}"))
+        Assert.Equal("true", api.Postar("Abastecimento/ExcluirAbastecimento", "{""codigo_equipamento"":11000,""numero_sequencia"":1,""usuario_logado"":""TESTES""}"))
 
         Assert.Equal(2, CInt(api.Executar("SELECT SUM(NumSeq_Abas) FROM Abastecimento WHERE NumPatEqu_Abas = 11000")))
     End Sub

@@ -7,7 +7,8 @@ Imports System.Threading
 ''' Starts UAUApi as start.sh does: the SQL Server stand-in with the product's schema, then the published
 ''' site (out/UAUApi, made by build.sh) on the web host that stands in for xsp4, each on 127.0.0.1 and a
 ''' free port (the site is served from a folder beside it whose Web.config names the stand-in's port), and
-''' stops both when the tests of the collection end.
+''' stops both when the tests of the collection end. The site starts behind the tests' own start
+''' (tests/SiteDeTestes), which signs in the user <see cref="Usuario"/> for every request.
 ''' </summary>
 Public Class ApiFixture
     Implements IDisposable
@@ -20,6 +21,11 @@ Public Class ApiFixture
     Public ReadOnly Property ConexaoBanco As String
 
     Public Sub New()
+        Me.New(False)
+    End Sub
+
+    ''' <param name="comOsChecks">True serves the site as start.sh does: its own Global.asax, behind its checks.</param>
+    Friend Sub New(comOsChecks As Boolean)
         Dim raiz = Path.GetDirectoryName(GetType(ApiFixture).Assembly.Location)
         While Not File.Exists(Path.Combine(raiz, "Backend.sln"))
             raiz = Path.GetDirectoryName(raiz.TrimEnd(Path.DirectorySeparatorChar))
@@ -36,10 +42,17 @@ Public Class ApiFixture
         Aguardar(portaBanco, "the SQL Server stand-in")
         ConexaoBanco = $"Data Source=127.0.0.1,{portaBanco};Initial Catalog=UAU;User ID=usruau;Password=123;Encrypt=false;Pooling=false"
 
-        File.Copy(Path.Combine(publicado, "Global.asax"), Path.Combine(Site, "Global.asax"))
         File.WriteAllText(Path.Combine(Site, "Web.config"),
-            File.ReadAllText(Path.Combine(publicado, "Web.config")).Replace("127.0.0.1,1433", $"127.0.0.1,{portaBanco}"))
-        Process.Start("ln", $"-s ""{Path.Combine(publicado, "bin")}"" ""{Path.Combine(Site, "bin")}""").WaitForExit()
+            File.ReadAllText(Path.Combine(publicado, "Web.config")).Replace("127.0.0.1,1433", $"127.0.0.1,{portaBanco}") _
+            .Replace("<appSettings>", $"<appSettings>{Environment.NewLine}    <add key=""UsuarioDosTestes"" value=""{Usuario}"" />"))
+        If comOsChecks Then
+            File.Copy(Path.Combine(publicado, "Global.asax"), Path.Combine(Site, "Global.asax"))
+            Process.Start("ln", $"-s ""{Path.Combine(publicado, "bin")}"" ""{Path.Combine(Site, "bin")}""").WaitForExit()
+        Else
+            File.WriteAllText(Path.Combine(Site, "Global.asax"), "<%@ Application Inherits=""SiteDeTestes.AplicacaoDeTestes"" Language=""C#"" %>")
+            Process.Start("cp", $"-rs ""{Path.Combine(publicado, "bin")}"" ""{Path.Combine(Site, "bin")}""").WaitForExit()
+            File.Copy(Path.Combine(raiz, "tests", "SiteDeTestes", "bin", "Release", "UAUApi.SiteDeTestes.dll"), Path.Combine(Site, "bin", "UAUApi.SiteDeTestes.dll"))
+        End If
 
         Dim porta = PortaLivre()
         servidor = Iniciar(Path.Combine(raiz, "stubs", "WebHost", "bin", "Release", "UauWebHost.exe"),
@@ -66,13 +79,13 @@ Public Class ApiFixture
         Return texto
     End Function
 
-    ''' <summary>
-    ''' Gives the API's login every right in a program: the site runs without its sign-in handler, so the
-    ''' permission checks ask for the empty login.
-    ''' </summary>
+    ''' <summary>The login of the user the tests' start signs in for every request.</summary>
+    Public Const Usuario As String = "TESTES"
+
+    ''' <summary>Gives the signed-in user every right in a program.</summary>
     Public Sub Permitir(programa As String)
-        Executar("INSERT INTO Usuarios (Login_usr, Nome_usr) SELECT '', 'API' WHERE NOT EXISTS (SELECT 1 FROM Usuarios WHERE Login_usr = '')")
-        Executar($"INSERT INTO UsrProg (User_up, Prog_up, Atrib_up) SELECT '', '{programa}', 126 WHERE NOT EXISTS (SELECT 1 FROM UsrProg WHERE User_up = '' AND Prog_up = '{programa}')")
+        Executar($"INSERT INTO Usuarios (Login_usr, Nome_usr) SELECT '{Usuario}', 'API' WHERE NOT EXISTS (SELECT 1 FROM Usuarios WHERE Login_usr = '{Usuario}')")
+        Executar($"INSERT INTO UsrProg (User_up, Prog_up, Atrib_up) SELECT '{Usuario}', '{programa}', 126 WHERE NOT EXISTS (SELECT 1 FROM UsrProg WHERE User_up = '{Usuario}' AND Prog_up = '{programa}')")
     End Sub
 
     ''' <summary>

@@ -263,9 +263,9 @@ Public Class AtendimentoTests
     ''' <summary>ConsultarPendenciasUsuarioDestino also lists the open pendencies of the department's representative, and leaves out the ones they resolved.</summary>
     <Fact>
     Public Sub PendenciasDoRepresentanteSoEmAberto()
-        api.Executar("INSERT INTO Usuarios (Login_usr, Nome_usr) SELECT '', 'API' WHERE NOT EXISTS (SELECT 1 FROM Usuarios WHERE Login_usr = '')")
+        api.Executar("INSERT INTO Usuarios (Login_usr, Nome_usr) SELECT 'TESTES', 'API' WHERE NOT EXISTS (SELECT 1 FROM Usuarios WHERE Login_usr = 'TESTES')")
         api.Executar("INSERT INTO Usuarios (Login_usr, Nome_usr, RepresentaGrupo_usr, RepresentaDepartamento_usr) VALUES ('rp14500', 'Representante 14500', 0, 1)")
-        api.Executar("INSERT INTO UsrLot (User_ul, Depto_ul) VALUES ('', '14500'), ('rp14500', '14500')")
+        api.Executar("INSERT INTO UsrLot (User_ul, Depto_ul) VALUES ('TESTES', '14500'), ('rp14500', '14500')")
         api.Executar("INSERT INTO Pendencia (QuemR_Pen, QdoL_pen, Num_pen, Desc_pen, QuemL_pen, DtPrev_pen, Status_pen, ComEmail_pen, NumDoc_pen, Empresa_pen) VALUES " &
             "('rp14500', '2026-11-02 08:00:00', 1, 'Aberta 14500', 'lanc14', '2031-05-10', 0, 0, '', 1), ('rp14500', '2026-11-02 08:00:00', 2, 'Resolvida 14501', 'lanc14', '2031-05-10', 1, 0, '', 1)")
 

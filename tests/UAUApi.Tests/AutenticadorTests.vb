@@ -41,14 +41,20 @@ Public Class AutenticadorTests
         Assert.Contains("Você não possui acesso a esse aplicativo!", pessoa.Content.ReadAsStringAsync().Result)
     End Sub
 
-    ''' <summary>Without a signed-in user the API answers that nobody is signed in, both to the check and to the signed-in user's data.</summary>
+    ''' <summary>
+    ''' The signed-in user is answered as signed in, and its data are refused as a user's, not a person's portal login; the
+    ''' logout signs it out.
+    ''' </summary>
     <Fact>
-    Public Sub SemUsuarioLogadoAsConsultasSaoRecusadas()
-        For Each rota In {"VerificaUsuarioLogado", "ConsultarDadosUsrLogado"}
-            Dim resposta = api.Cliente.PostAsync("api/v1/Autenticador/" & rota, New StringContent("", Text.Encoding.UTF8, "application/json")).Result
-            Assert.Equal(HttpStatusCode.Unauthorized, resposta.StatusCode)
-            Assert.Contains("Usuário não está logado!", resposta.Content.ReadAsStringAsync().Result)
-        Next
+    Public Sub UsuarioLogadoVerificadoEDadosSoDePessoa()
+        Dim pedir = Function(rota As String) api.Cliente.PostAsync("api/v1/Autenticador/" & rota, New StringContent("", Text.Encoding.UTF8, "application/json")).Result
+
+        Assert.Equal(HttpStatusCode.OK, pedir("VerificaUsuarioLogado").StatusCode)
+        Dim dados = pedir("ConsultarDadosUsrLogado")
+        Assert.Equal(HttpStatusCode.BadRequest, dados.StatusCode)
+        Assert.Contains("Implementado apenas para usuários do tipo pessoa!", dados.Content.ReadAsStringAsync().Result)
+        Dim saida = pedir("LogoutUsuario")
+        Assert.True(saida.StatusCode = HttpStatusCode.OK, saida.Content.ReadAsStringAsync().Result)
     End Sub
 
     ''' <summary>

@@ -242,11 +242,11 @@ Public Class BoletoServicesTests
             api.Executar($"INSERT INTO RecebAuto (SeuNum_Rea, Banco_Rea, NumParcPrc_Rea, TipoPrc_Rea, NumParcGerPrc_Rea, Empresa_rea, ObraPrc_Rea, NumVendPrc_Rea) VALUES ({boleto.Item1}, 21040, {boleto.Item3}, 'P', 1, 21040, 'BC21', 21040)")
         Next
 
-        Dim porPessoa = JArray.Parse(api.Postar("BoletoServices/ConsultarBoletosDoCliente", "{""codPessoa"":21040,""naoMostraBoletoVencido"":false,""usuario"":"""",""tipo_usuario"":1}"))
+        Dim porPessoa = JArray.Parse(api.Postar("BoletoServices/ConsultarBoletosDoCliente", "{""codPessoa"":21040,""naoMostraBoletoVencido"":false,""usuario"":""TESTES"",""tipo_usuario"":1}"))
         Assert.Equal({"21041 N21041 Banco 21040 0-Não", "21040 N21040 Banco 21040 0-Não"}, porPessoa.Select(Function(b) $"{b("seuNumero")} {b("nossoNumero")} {b("nomeBanco")} {b("boletoEnviado")}"))
         Dim porVenda = Linhas(api.Postar("BoletoServices/ConsultarBoletosReimpressao", "{""empresa"":21040,""obra"":""BC21"",""num_venda"":21040,""naomostraboleto_vencido"":true}"))
         Assert.Equal({"21040"}, porVenda.Select(Function(b) CStr(b("SeuNum_Bol"))))
-        Dim pagina = Linhas(api.Postar("BoletoServices/ConsultarBoletosDoClienteMob", "{""cod_pessoa"":21040,""naomostraboleto_vencido"":false,""usuario"":"""",""limit"":1,""where_clausule"":"" Row > 1""}"))
+        Dim pagina = Linhas(api.Postar("BoletoServices/ConsultarBoletosDoClienteMob", "{""cod_pessoa"":21040,""naomostraboleto_vencido"":false,""usuario"":""TESTES"",""limit"":1,""where_clausule"":"" Row > 1""}"))
         Assert.Equal({"21040"}, pagina.Select(Function(b) CStr(b("SeuNum_Bol"))))
     End Sub
 
@@ -266,7 +266,7 @@ Public Class BoletoServicesTests
             api.Executar($"INSERT INTO RecebAuto (SeuNum_Rea, Banco_Rea, NumParcPrc_Rea, TipoPrc_Rea, NumParcGerPrc_Rea, Empresa_rea, ObraPrc_Rea, NumVendPrc_Rea) VALUES ({boleto.Item1}, 32752, {boleto.Item1}, 'P', 1, 32752, 'H4590', {boleto.Item2})")
         Next
 
-        Dim boletos = JArray.Parse(api.Postar("BoletoServices/ConsultarBoletosDoCliente", "{""codPessoa"":45900,""naoMostraBoletoVencido"":true,""usuario"":"""",""tipo_usuario"":1}"))
+        Dim boletos = JArray.Parse(api.Postar("BoletoServices/ConsultarBoletosDoCliente", "{""codPessoa"":45900,""naoMostraBoletoVencido"":true,""usuario"":""TESTES"",""tipo_usuario"":1}"))
         Assert.Equal({"45900"}, boletos.Select(Function(b) CStr(b("seuNumero"))))
     End Sub
 

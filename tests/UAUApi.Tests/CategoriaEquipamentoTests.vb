@@ -12,7 +12,7 @@ Public Class CategoriaEquipamentoTests
         api.Permitir("PTCATEGORIAEQUIPAMENTO")
         api.Executar("INSERT INTO CategoriaEquipamento (Codigo_CatEqu, DescCategoria_CatEqu) VALUES (7000, 'Leves')")
 
-        Dim codigo = api.Postar("CategoriaEquipamento/GravarDados", "{""info_dados"":{""codigo_catequ"":7000,""desccategoria_catequ"":""Pesados 7000""},""usuario_logado"":""""}")
+        Dim codigo = api.Postar("CategoriaEquipamento/GravarDados", "{""info_dados"":{""codigo_catequ"":7000,""desccategoria_catequ"":""Pesados 7000""},""usuario_logado"":""TESTES""}")
 
         Assert.Equal("7000", codigo)
         Assert.Equal("Pesados 7000", api.Executar("SELECT DescCategoria_CatEqu FROM CategoriaEquipamento WHERE Codigo_CatEqu = 7000"))
@@ -24,7 +24,7 @@ Public Class CategoriaEquipamentoTests
         api.Permitir("PTCATEGORIAEQUIPAMENTO")
         api.Executar("INSERT INTO CategoriaEquipamento (Codigo_CatEqu, DescCategoria_CatEqu) VALUES (11000, 'Leves')")
 
-        Assert.Equal("""""", api.Postar("CategoriaEquipamento/ExcluirDados", "{""codigo"":""11000"",""usuario_logado"":""""}"))
+        Assert.Equal("""""", api.Postar("CategoriaEquipamento/ExcluirDados", "{""codigo"":""11000"",""usuario_logado"":""TESTES""}"))
 
         Assert.Equal(0, CInt(api.Executar("SELECT COUNT(*) FROM CategoriaEquipamento WHERE Codigo_CatEqu = 11000")))
     End Sub
@@ -42,7 +42,7 @@ Public Class CategoriaEquipamentoTests
     Public Sub ValidarExclusaoDizQuantosEquipamentosUsamACategoria()
         api.Permitir("PTCATEGORIAEQUIPAMENTO")
         api.Executar("INSERT INTO Equipamento (NumPat_Equ, TipoControle_Equ, CodCatEqu_Equ) VALUES (22040, 0, 22040), (22041, 0, 22040), (22042, 0, 22041)")
-        Dim validar = Function(codigo As Integer) api.Postar("CategoriaEquipamento/ValidarExclusãoDados", $"{{""codigo"":""{codigo}"",""usuario_logado"":""""}}")
+        Dim validar = Function(codigo As Integer) api.Postar("CategoriaEquipamento/ValidarExclusãoDados", $"{{""codigo"":""{codigo}"",""usuario_logado"":""TESTES""}}")
 
         Assert.Contains("Existem equipamentos", validar(22040))
         Assert.Contains("Existe um equipamento", validar(22041))

@@ -185,4 +185,14 @@ Public Class ComposicoesTests
         Assert.Contains($"Campo alterado: Descrição{vbLf}Valor anterior: Reboco 31090{vbLf}Valor atual: Reboco novo 31090", evento.Replace(vbCr, ""))
         Assert.DoesNotContain("C31091", evento)
     End Sub
+
+    ''' <summary>A composition put in alone is stored for the signed-in user, who may change compositions (OBCOMGER).</summary>
+    <Fact>
+    Public Sub ComposicaoInseridaPeloUsuarioLogado()
+        api.Permitir("OBCOMGER")
+
+        api.Postar("Composicoes/InserirComposicoes", "{""codigo"":""C99102"",""descricao"":""Piso 99102"",""unidade"":""M2"",""tipoCusto"":""D""}")
+
+        Assert.Equal("Piso 99102", api.Executar("SELECT Descr_comp FROM Composicoes WHERE Cod_comp = 'C99102'"))
+    End Sub
 End Class

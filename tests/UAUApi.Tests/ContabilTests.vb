@@ -93,4 +93,12 @@ Public Class ContabilTests
         Assert.Equal({"1.1 D 10 03/2024", "2.1 C 7 02/2024", "2.1 D 4 02/2024"}, saldos.Select(
             Function(s) $"{s("Conta")} {s("CreditoDebito")} {CDec(s("Valor"))} {CDate(s("Mes")):MM/yyyy}").OrderBy(Function(s) s))
     End Sub
+
+    ''' <summary>The income statement's groups are built on the shared connection, which each request has open.</summary>
+    <Fact>
+    Public Sub GruposDaDreNaConexaoCompartilhada()
+        Dim grupos = api.Postar("RelatorioContabil/ConsultarGrupoDRE", "{""ano_fiscal"":2024,""numero_mascara"":1,""empresas"":""1"",""tipo_fechamento"":0,""tipo_lancamento"":0,""buscar_agrupadores"":false,""mes"":1}")
+
+        Assert.StartsWith("[", grupos)
+    End Sub
 End Class

@@ -12,7 +12,7 @@ Public Class CorEquipamentoTests
         api.Permitir("PTCOREQUIPAMENTO")
         api.Executar("INSERT INTO CorEquipamento (Codigo_CorEqu, DescCor_CorEqu) VALUES (7000, 'Azul')")
 
-        Dim codigo = api.Postar("CorEquipamento/GravarDados", "{""info_dados"":{""codigo_corequ"":7000,""desccor_corequ"":""Amarelo 7000""},""usuario_logado"":""""}")
+        Dim codigo = api.Postar("CorEquipamento/GravarDados", "{""info_dados"":{""codigo_corequ"":7000,""desccor_corequ"":""Amarelo 7000""},""usuario_logado"":""TESTES""}")
 
         Assert.Equal("7000", codigo)
         Assert.Equal("Amarelo 7000", api.Executar("SELECT DescCor_CorEqu FROM CorEquipamento WHERE Codigo_CorEqu = 7000"))
@@ -24,7 +24,7 @@ Public Class CorEquipamentoTests
         api.Permitir("PTCOREQUIPAMENTO")
         api.Executar("INSERT INTO CorEquipamento (Codigo_CorEqu, DescCor_CorEqu) VALUES (11000, 'Verde')")
 
-        Assert.Equal("""""", api.Postar("CorEquipamento/ExcluirDados", "{""codigo"":""11000"",""usuario_logado"":""""}"))
+        Assert.Equal("""""", api.Postar("CorEquipamento/ExcluirDados", "{""codigo"":""11000"",""usuario_logado"":""TESTES""}"))
 
         Assert.Equal(0, CInt(api.Executar("SELECT COUNT(*) FROM CorEquipamento WHERE Codigo_CorEqu = 11000")))
     End Sub
@@ -42,7 +42,7 @@ Public Class CorEquipamentoTests
     Public Sub ValidarExclusaoDizQuantosEquipamentosUsamACor()
         api.Permitir("PTCOREQUIPAMENTO")
         api.Executar("INSERT INTO Equipamento (NumPat_Equ, TipoControle_Equ, CodCorEqu_Equ) VALUES (22060, 0, 22060), (22061, 0, 22060), (22062, 0, 22061)")
-        Dim validar = Function(codigo As Integer) api.Postar("CorEquipamento/ValidarExclusãoDados", $"{{""codigo"":""{codigo}"",""usuario_logado"":""""}}")
+        Dim validar = Function(codigo As Integer) api.Postar("CorEquipamento/ValidarExclusãoDados", $"{{""codigo"":""{codigo}"",""usuario_logado"":""TESTES""}}")
 
         Assert.Contains("Existem equipamentos", validar(22060))
         Assert.Contains("Existe um equipamento", validar(22061))

@@ -35,7 +35,7 @@ Public Class DiarioEquipamentoTests
         api.Permitir("PTAPONTAMENTODIARIO")
         Equipamento(11000, 11, "DE11")
 
-        Dim sequencia = api.Postar("DiarioEquipamento/GravarDados", "{""usuario_logado"":"""",""info_dados"":{""NumPatEqu_DiaEqu"":11000," &
+        Dim sequencia = api.Postar("DiarioEquipamento/GravarDados", "{""usuario_logado"":""TESTES"",""info_dados"":{""NumPatEqu_DiaEqu"":11000," &
             """DataSaida_DiaEqu"":""2024-03-01T08:00:00"",""HorimetroSaida_DiaEqu"":100,""DataRetorno_DiaEqu"":""2024-03-01T17:00:00"",""HorimetroRetorno_DiaEqu"":150," &
             """Origem_DiaEqu"":""Patio"",""Destino_DiaEqu"":""Obra"",""DescServ_DiaEqu"":""Terraplenagem"",""CodOperador_DiaEqu"":11000," &
             """EmpObrLotacao_DiaEqu"":11,""CodObrLotacao_DiaEqu"":""DE11"",""DataAlt_DiaEqu"":""2024-03-01""}}")
@@ -43,9 +43,9 @@ Public Class DiarioEquipamentoTests
         Assert.Equal("1", sequencia)
         Assert.Equal("Terraplenagem", CStr(api.Executar("SELECT DescServ_DiaEqu FROM DiarioEquipamento WHERE NumPatEqu_DiaEqu = 11000 AND NumSeq_DiaEqu = 1")))
         Assert.Equal("2", api.Postar("DiarioEquipamento/GerarProximoCodigo", "{""codigo"":11000}"))
-        Assert.Equal("150.0", api.Postar("DiarioEquipamento/GerarProximoHodometroInicial", "{""codigo"":11000,""usuario_logado"":""""}"))
+        Assert.Equal("150.0", api.Postar("DiarioEquipamento/GerarProximoHodometroInicial", "{""codigo"":11000,""usuario_logado"":""TESTES""}"))
 
-        Assert.Equal("true", api.Postar("DiarioEquipamento/ExcluirDados", "{""codigo"":11000,""numero_sequencia"":1,""usuario_logado"":""""}"))
+        Assert.Equal("true", api.Postar("DiarioEquipamento/ExcluirDados", "{""codigo"":11000,""numero_sequencia"":1,""usuario_logado"":""TESTES""}"))
         Assert.Equal(0, CInt(api.Executar("SELECT COUNT(*) FROM DiarioEquipamento WHERE NumPatEqu_DiaEqu = 11000")))
     End Sub
 
@@ -56,7 +56,7 @@ Public Class DiarioEquipamentoTests
         Equipamento(11510, 11, "DE115")
         api.Executar("INSERT INTO DiarioEquipamento (NumPatEqu_DiaEqu, NumSeq_DiaEqu, DataSaida_DiaEqu, HorimetroSaida_DiaEqu, DataRetorno_DiaEqu, HorimetroRetorno_DiaEqu, CodOperador_DiaEqu) VALUES " &
             "(11510, 1, '2024-03-01 08:00', 100, '2024-03-01 17:00', 150, 11510), (11510, 2, '2024-03-02 08:00', 160, '2024-03-02 17:00', 200, 11510)")
-        Dim alterar = Sub(saida As Integer) api.Postar("DiarioEquipamento/GravarDados", "{""usuario_logado"":"""",""info_dados"":{""NumPatEqu_DiaEqu"":11510,""NumSeq_DiaEqu"":2," &
+        Dim alterar = Sub(saida As Integer) api.Postar("DiarioEquipamento/GravarDados", "{""usuario_logado"":""TESTES"",""info_dados"":{""NumPatEqu_DiaEqu"":11510,""NumSeq_DiaEqu"":2," &
             """DataSaida_DiaEqu"":""2024-03-02T08:00:00"",""HorimetroSaida_DiaEqu"":" & saida & ",""DataRetorno_DiaEqu"":""2024-03-02T17:00:00"",""HorimetroRetorno_DiaEqu"":200," &
             """Origem_DiaEqu"":""Patio"",""Destino_DiaEqu"":""Obra"",""DescServ_DiaEqu"":""Terraplenagem"",""CodOperador_DiaEqu"":11510," &
             """EmpObrLotacao_DiaEqu"":11,""CodObrLotacao_DiaEqu"":""DE115"",""UsrCad_DiaEqu"":""ANA"",""DataCad_DiaEqu"":""2024-03-02""}}")
@@ -86,7 +86,7 @@ Public Class DiarioEquipamentoTests
     <Fact>
     Public Sub DiarioValidoSoComSaidaAntesDaChegada()
         api.Permitir("PTAPONTAMENTODIARIO")
-        Dim valido = Function(retorno As String, chegada As Integer) api.Postar("DiarioEquipamento/ValidarGravacaoDados", "{""usuario_logado"":"""",""inclusao"":true,""info_dados"":{""NumPatEqu_DiaEqu"":18021," &
+        Dim valido = Function(retorno As String, chegada As Integer) api.Postar("DiarioEquipamento/ValidarGravacaoDados", "{""usuario_logado"":""TESTES"",""inclusao"":true,""info_dados"":{""NumPatEqu_DiaEqu"":18021," &
             """DataSaida_DiaEqu"":""2024-03-01T08:00:00"",""HorimetroSaida_DiaEqu"":100,""DataRetorno_DiaEqu"":""" & retorno & """,""HorimetroRetorno_DiaEqu"":" & chegada & "," &
             """Origem_DiaEqu"":""Patio"",""DescServ_DiaEqu"":""Terraplenagem"",""CodOperador_DiaEqu"":18021,""EmpObrLotacao_DiaEqu"":18021,""CodObrLotacao_DiaEqu"":""DE180""}}")
 
@@ -102,7 +102,7 @@ Public Class DiarioEquipamentoTests
         api.Executar("INSERT INTO DiarioEquipamento (NumPatEqu_DiaEqu, NumSeq_DiaEqu, DataSaida_DiaEqu, HorimetroSaida_DiaEqu, DataRetorno_DiaEqu, HorimetroRetorno_DiaEqu, CodOperador_DiaEqu) VALUES " &
             "(66000, 1, '2024-03-01 08:00', 100, '2024-03-01 17:00', 150, 66000), (66000, 2, '2024-03-02 08:00', 160, '2024-03-02 17:00', 200, 66000)")
 
-        Dim sequencia = api.Postar("DiarioEquipamento/GravarDados", "{""usuario_logado"":"""",""info_dados"":{""NumPatEqu_DiaEqu"":66000,""DataSaida_DiaEqu"":""2024-03-03T08:00:00"",""HorimetroSaida_DiaEqu"":170," &
+        Dim sequencia = api.Postar("DiarioEquipamento/GravarDados", "{""usuario_logado"":""TESTES"",""info_dados"":{""NumPatEqu_DiaEqu"":66000,""DataSaida_DiaEqu"":""2024-03-03T08:00:00"",""HorimetroSaida_DiaEqu"":170," &
             """Origem_DiaEqu"":""Patio"",""DescServ_DiaEqu"":""Terraplenagem"",""CodOperador_DiaEqu"":66000,""EmpObrLotacao_DiaEqu"":32762,""CodObrLotacao_DiaEqu"":""DE660""}}")
 
         Assert.Equal("0", sequencia)
@@ -117,7 +117,7 @@ Public Class DiarioEquipamentoTests
         api.Executar("INSERT INTO DiarioEquipamento (NumPatEqu_DiaEqu, NumSeq_DiaEqu, DataSaida_DiaEqu, HorimetroSaida_DiaEqu, DataRetorno_DiaEqu, HorimetroRetorno_DiaEqu, CodOperador_DiaEqu) VALUES " &
             "(55400, 1, '2024-03-01 08:00', 100, '2024-03-01 17:00', 150, 55400)")
 
-        api.Postar("DiarioEquipamento/GravarDados", "{""usuario_logado"":"""",""info_dados"":{""NumPatEqu_DiaEqu"":55400,""NumSeq_DiaEqu"":1,""DataSaida_DiaEqu"":""2024-03-01T08:00:00""," &
+        api.Postar("DiarioEquipamento/GravarDados", "{""usuario_logado"":""TESTES"",""info_dados"":{""NumPatEqu_DiaEqu"":55400,""NumSeq_DiaEqu"":1,""DataSaida_DiaEqu"":""2024-03-01T08:00:00""," &
             """HorimetroSaida_DiaEqu"":100,""DataRetorno_DiaEqu"":""2024-03-01T17:00:00"",""HorimetroRetorno_DiaEqu"":150,""Origem_DiaEqu"":""Patio"",""DescServ_DiaEqu"":""Revisado""," &
             """CodOperador_DiaEqu"":55400,""EmpObrLotacao_DiaEqu"":32756,""CodObrLotacao_DiaEqu"":""DE554"",""UsrCad_DiaEqu"":""ANA"",""DataCad_DiaEqu"":""2024-03-01""}}")
         Assert.Equal("Revisado", CStr(api.Executar("SELECT DescServ_DiaEqu FROM DiarioEquipamento WHERE NumPatEqu_DiaEqu = 55400")))
@@ -131,7 +131,7 @@ Public Class DiarioEquipamentoTests
         api.Executar("INSERT INTO DiarioEquipamento (NumPatEqu_DiaEqu, NumSeq_DiaEqu, DataSaida_DiaEqu, HorimetroSaida_DiaEqu, DataRetorno_DiaEqu, HorimetroRetorno_DiaEqu, CodOperador_DiaEqu) VALUES " &
             "(44110, 1, '2024-03-01 08:00', 100, '2024-03-01 17:00', 150, 44110)")
 
-        api.Postar("DiarioEquipamento/GravarDados", "{""usuario_logado"":"""",""info_dados"":{""NumPatEqu_DiaEqu"":44110,""NumSeq_DiaEqu"":1,""DataSaida_DiaEqu"":""2024-03-01T08:00:00""," &
+        api.Postar("DiarioEquipamento/GravarDados", "{""usuario_logado"":""TESTES"",""info_dados"":{""NumPatEqu_DiaEqu"":44110,""NumSeq_DiaEqu"":1,""DataSaida_DiaEqu"":""2024-03-01T08:00:00""," &
             """HorimetroSaida_DiaEqu"":100,""Origem_DiaEqu"":""Patio"",""DescServ_DiaEqu"":""Ainda na obra"",""CodOperador_DiaEqu"":44110,""EmpObrLotacao_DiaEqu"":4411," &
             """CodObrLotacao_DiaEqu"":""DE441"",""UsrCad_DiaEqu"":""ANA"",""DataCad_DiaEqu"":""2024-03-01""}}")
         Assert.Equal("Ainda na obra 0", CStr(api.Executar("SELECT DescServ_DiaEqu + ' ' + CAST(COUNT(HorimetroRetorno_DiaEqu) + COUNT(DataRetorno_DiaEqu) AS VARCHAR) FROM DiarioEquipamento WHERE NumPatEqu_DiaEqu = 44110 GROUP BY DescServ_DiaEqu")))

@@ -43,7 +43,7 @@ Public Class EquipamentoTests
         api.Postar("Equipamento/DesfazerVinculoTipoCombustivelComEquipamento", "{""codigotipo_combustivel"":""B1103"",""codigo_equipamento"":11030}")
         Assert.Equal("C1103", vinculos())
 
-        Assert.Equal("""""", api.Postar("Equipamento/ExcluirEquipamento", "{""codigo_equipamento"":11030,""usuario"":""""}"))
+        Assert.Equal("""""", api.Postar("Equipamento/ExcluirEquipamento", "{""codigo_equipamento"":11030,""usuario"":""TESTES""}"))
         Assert.Equal("", vinculos())
         Assert.Equal(0, CInt(api.Executar("SELECT COUNT(*) FROM Equipamento WHERE NumPat_Equ = 11030")))
     End Sub

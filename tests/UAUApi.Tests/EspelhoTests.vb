@@ -75,7 +75,7 @@ Public Class EspelhoTests
     Public Sub ClienteUnidSemVenda()
         api.Executar("INSERT INTO UnidadePer (Empresa_unid, Obra_unid, Prod_unid, NumPer_unid) VALUES (5747, 'E5743', 57437, 1)")
 
-        Assert.Equal("""""", api.Postar("Espelho/ConsultarClienteUnid", "{""empresa"":""5747"",""obra"":""E5743"",""cod_prod"":""57437"",""cod_person"":""1"",""usuario_logado"":""""}"))
+        Assert.Equal("""""", api.Postar("Espelho/ConsultarClienteUnid", "{""empresa"":""5747"",""obra"":""E5743"",""cod_prod"":""57437"",""cod_person"":""1"",""usuario_logado"":""TESTES""}"))
     End Sub
 
     ''' <summary>An unsold unit for sale is worth its quantity times the minimum price.</summary>
@@ -114,8 +114,8 @@ Public Class EspelhoTests
     <Fact>
     Public Sub UnidadePerPorChave()
         api.Permitir("GEPRDSRV")
-        api.Executar("UPDATE UsrProg SET Atrib_up = Atrib_up | 512 WHERE User_up = '' AND Prog_up = 'GEPRDSRV'")
-        api.Executar("INSERT INTO ObrUsr (Emp_uo, Obr_uo, Usr_uo) VALUES (5752, 'E5743', '')")
+        api.Executar("UPDATE UsrProg SET Atrib_up = Atrib_up | 512 WHERE User_up = 'TESTES' AND Prog_up = 'GEPRDSRV'")
+        api.Executar("INSERT INTO ObrUsr (Emp_uo, Obr_uo, Usr_uo) VALUES (5752, 'E5743', 'TESTES')")
         api.Executar("INSERT INTO UnidadePer (Empresa_unid, Obra_unid, Prod_unid, NumPer_unid, Identificador_unid, Codigo_unid) VALUES (5752, 'E5743', 57442, 1, 'A-57442', 'P1')")
 
         Assert.Contains("A-57442", api.Postar("Espelho/ConsultarUnidadePerPorChave", "{""codigoEmpresa"":5752,""codigoProduto"":57442,""numeroPersonalizacao"":1}"))
@@ -125,8 +125,8 @@ Public Class EspelhoTests
     <Fact>
     Public Sub StatusDaUnidadeAlterado()
         api.Permitir("GEPERPROD")
-        api.Executar("UPDATE UsrProg SET Atrib_up = Atrib_up | 1024 WHERE User_up = '' AND Prog_up = 'GEPERPROD'")
-        api.Executar("INSERT INTO ObrUsr (Emp_uo, Obr_uo, Usr_uo) VALUES (5753, 'E5743', '')")
+        api.Executar("UPDATE UsrProg SET Atrib_up = Atrib_up | 1024 WHERE User_up = 'TESTES' AND Prog_up = 'GEPERPROD'")
+        api.Executar("INSERT INTO ObrUsr (Emp_uo, Obr_uo, Usr_uo) VALUES (5753, 'E5743', 'TESTES')")
         api.Executar("INSERT INTO UnidadePer (Empresa_unid, Obra_unid, Prod_unid, NumPer_unid, Vendido_unid, NumCategStatus_unid) VALUES (5753, 'E5743', 57443, 1, 0, 0)")
 
         api.Postar("Espelho/AlterarStatusUnidade", "{""codigoEmpresa"":5753,""codigoProduto"":57443,""numeroPersonalizacao"":1,""novoStatusUnidade"":7,""motivoAlteracao"":""Acerto""}")
@@ -139,8 +139,8 @@ Public Class EspelhoTests
     Public Sub DataEntregaChavesAlterada()
         api.Permitir("GEPERPROD")
         api.Permitir("GEPERPRODENTCHAVES")
-        api.Executar("UPDATE UsrProg SET Atrib_up = Atrib_up | 2048 WHERE User_up = '' AND Prog_up = 'GEPERPROD'")
-        api.Executar("INSERT INTO ObrUsr (Emp_uo, Obr_uo, Usr_uo) VALUES (5754, 'E5743', '')")
+        api.Executar("UPDATE UsrProg SET Atrib_up = Atrib_up | 2048 WHERE User_up = 'TESTES' AND Prog_up = 'GEPERPROD'")
+        api.Executar("INSERT INTO ObrUsr (Emp_uo, Obr_uo, Usr_uo) VALUES (5754, 'E5743', 'TESTES')")
         api.Executar("INSERT INTO UnidadePer (Empresa_unid, Obra_unid, Prod_unid, NumPer_unid, Vendido_unid) VALUES (5754, 'E5743', 57444, 1, 0)")
 
         api.Postar("Espelho/AlterarDataEntregaChavesUnidade", "{""codigoEmpresa"":5754,""codigoProduto"":57444,""numeroPersonalizacao"":1,""dataEntregaChaves"":""2025-06-30""}")
@@ -162,7 +162,7 @@ Public Class EspelhoTests
     Public Sub PersonalizacoesComPrecos()
         api.Executar("INSERT INTO UnidadePer (Empresa_unid, Obra_unid, Prod_unid, NumPer_unid, Vendido_unid, Identificador_unid, ValPreco_unid) VALUES (5756, 'E5743', 57446, 1, 0, 'A-57446', 250000)")
 
-        Assert.Contains("A-57446", api.Postar("Espelho/ConsultarPersonalizacoesComPrecos", "{""usuario"":"""",""empresa"":5756,""num_produto"":57446,""cod_obra"":""E5743"",""tipo_contrato"":0,""datatabela_preco"":""2024-01-01""}"))
+        Assert.Contains("A-57446", api.Postar("Espelho/ConsultarPersonalizacoesComPrecos", "{""usuario"":""TESTES"",""empresa"":5756,""num_produto"":57446,""cod_obra"":""E5743"",""tipo_contrato"":0,""datatabela_preco"":""2024-01-01""}"))
     End Sub
 
     ''' <summary>A unit for sale's lowest price is its share of the unit's price.</summary>

@@ -25,7 +25,7 @@ Public Class FiscalTests
         api.Permitir("CLIMPDADOS")
         api.Executar("INSERT INTO Empresas (Codigo_emp, Desc_emp) VALUES (12050, 'Contabil Doze')")
         api.Executar("INSERT INTO Obras (Empresa_obr, Cod_obr, Descr_obr) VALUES (12050, 'LF1', 'Sede')")
-        api.Executar("INSERT INTO ObrUsr (Emp_uo, Obr_uo, Usr_uo) VALUES (12050, 'LF1', '')")
+        api.Executar("INSERT INTO ObrUsr (Emp_uo, Obr_uo, Usr_uo) VALUES (12050, 'LF1', 'TESTES')")
         api.Executar("INSERT INTO MascaraGeralEmpresa (Empresa_mge, Ano_mge, NumMsc_mge) VALUES (12050, 2024, 12050)")
         api.Executar("INSERT INTO PlanoContas (NumMsc_plc, Ano_plc, Conta_plc, ResCnt_plc, Desc_plc) VALUES (12050, 2024, '1.1.12050', '0', 'Caixa'), (12050, 2024, '2.1.12050', '0', 'Fornecedores')")
         Dim lancamento = Function(conta As String, acao As String) $"<LancamentoFiscal><Empresa>12050</Empresa><Data>2024-05-15</Data><Valor>150.25</Valor><Conta>{conta}</Conta>" &
@@ -76,7 +76,7 @@ Public Class FiscalTests
         api.Permitir("CLIMPDADOS")
         api.Executar("INSERT INTO Empresas (Codigo_emp, Desc_emp) VALUES (28000, 'Contabil 28000')")
         api.Executar("INSERT INTO Obras (Empresa_obr, Cod_obr, Descr_obr) VALUES (28000, 'LF28', 'Sede')")
-        api.Executar("INSERT INTO ObrUsr (Emp_uo, Obr_uo, Usr_uo) VALUES (28000, 'LF28', '')")
+        api.Executar("INSERT INTO ObrUsr (Emp_uo, Obr_uo, Usr_uo) VALUES (28000, 'LF28', 'TESTES')")
         api.Executar("INSERT INTO MascaraGeralEmpresa (Empresa_mge, Ano_mge, NumMsc_mge) VALUES (28000, 2024, 28000)")
         api.Executar("INSERT INTO PlanoContas (NumMsc_plc, Ano_plc, Conta_plc, ResCnt_plc, Desc_plc) VALUES (28000, 2024, '1.1.28000', '0', 'Caixa'), (28000, 2024, '2.1.28000', '0', 'Fornecedores')")
         Dim data = "15/05/2024"
@@ -115,7 +115,7 @@ Public Class FiscalTests
         api.Executar("INSERT INTO Empresas (Codigo_emp, Desc_emp) SELECT 32760, 'Investida 32760' WHERE NOT EXISTS (SELECT 1 FROM Empresas WHERE Codigo_emp = 32760)")
         api.Executar("INSERT INTO Empresas (Codigo_emp, Desc_emp) SELECT 32761, 'Empresa 32761' WHERE NOT EXISTS (SELECT 1 FROM Empresas WHERE Codigo_emp = 32761)")
         api.Executar("INSERT INTO Obras (Empresa_obr, Cod_obr, Descr_obr) VALUES (32759, 'LF60', 'Sede')")
-        api.Executar("INSERT INTO ObrUsr (Emp_uo, Obr_uo, Usr_uo) VALUES (32759, 'LF60', '')")
+        api.Executar("INSERT INTO ObrUsr (Emp_uo, Obr_uo, Usr_uo) VALUES (32759, 'LF60', 'TESTES')")
         api.Executar("INSERT INTO MascaraGeralEmpresa (Empresa_mge, Ano_mge, NumMsc_mge) VALUES (32759, 2024, 32759)")
         api.Executar("INSERT INTO PlanoContas (NumMsc_plc, Ano_plc, Conta_plc, ResCnt_plc, Desc_plc) VALUES (32759, 2024, '1.1.60000', '0', 'Caixa'), (32759, 2024, '2.1.60000', '0', 'Participacoes')")
         Dim par = Function(sequencia As Integer, tipo As Integer, investida As String) String.Concat(From acao In {("D", "1.1.60000"), ("C", "2.1.60000")} Select
@@ -137,7 +137,7 @@ Public Class FiscalTests
         api.Permitir("CLIMPDADOS")
         api.Executar("INSERT INTO Empresas (Codigo_emp, Desc_emp) VALUES (32754, 'Contabil 32754')")
         api.Executar("INSERT INTO Obras (Empresa_obr, Cod_obr, Descr_obr) VALUES (32754, 'LF54', 'Sede')")
-        api.Executar("INSERT INTO ObrUsr (Emp_uo, Obr_uo, Usr_uo) VALUES (32754, 'LF54', '')")
+        api.Executar("INSERT INTO ObrUsr (Emp_uo, Obr_uo, Usr_uo) VALUES (32754, 'LF54', 'TESTES')")
         api.Executar("INSERT INTO MascaraGeralEmpresa (Empresa_mge, Ano_mge, NumMsc_mge) VALUES (32754, 2024, 32754)")
         api.Executar("INSERT INTO PlanoContas (NumMsc_plc, Ano_plc, Conta_plc, ResCnt_plc, Desc_plc) VALUES (32754, 2024, '1.1.50000', '0', 'Caixa')")
         Dim xml = "<Lancamentos xmlns=""http://www.erp.example""><LancamentoSocietario><Empresa>32754</Empresa><Data>2024-01-01</Data><Valor>80</Valor><Conta>1.1.50000</Conta>" &
@@ -154,7 +154,7 @@ Public Class FiscalTests
         api.Permitir("CLIMPDADOS")
         api.Executar("INSERT INTO Empresas (Codigo_emp, Desc_emp) VALUES (32764, 'Contabil 32764')")
         api.Executar("INSERT INTO Obras (Empresa_obr, Cod_obr, Descr_obr) VALUES (32764, 'LF65', 'Sede')")
-        api.Executar("INSERT INTO ObrUsr (Emp_uo, Obr_uo, Usr_uo) VALUES (32764, 'LF65', '')")
+        api.Executar("INSERT INTO ObrUsr (Emp_uo, Obr_uo, Usr_uo) VALUES (32764, 'LF65', 'TESTES')")
         api.Executar("INSERT INTO MascaraGeralEmpresa (Empresa_mge, Ano_mge, NumMsc_mge) VALUES (32764, 2024, 65000)")
         api.Executar("INSERT INTO PlanoContas (NumMsc_plc, Ano_plc, Conta_plc, ResCnt_plc, Desc_plc) VALUES (65000, 2024, '1.1.65000', '0', 'Caixa'), (65000, 2024, '2.1.65000', '0', 'Fornecedores')")
         api.Executar("INSERT INTO ConfigEmpresas (CodEmp_cfg, Tipo_cfg, CodTipo_cfg, Configuracao_cfg, Valor_cfg) VALUES (32764, 0, 0, 'WHistoricoContabil', 'SIM')")
@@ -179,7 +179,7 @@ Public Class FiscalTests
         api.Permitir("CLIMPDADOS")
         api.Executar("INSERT INTO Empresas (Codigo_emp, Desc_emp) VALUES (32740, 'Contabil 32740'), (32741, 'Investida 32741')")
         api.Executar("INSERT INTO Obras (Empresa_obr, Cod_obr, Descr_obr) VALUES (32740, 'LF370', 'Sede'), (32741, 'LF371', 'Sede')")
-        api.Executar("INSERT INTO ObrUsr (Emp_uo, Obr_uo, Usr_uo) VALUES (32740, 'LF370', ''), (32741, 'LF371', '')")
+        api.Executar("INSERT INTO ObrUsr (Emp_uo, Obr_uo, Usr_uo) VALUES (32740, 'LF370', 'TESTES'), (32741, 'LF371', 'TESTES')")
         api.Executar("INSERT INTO MascaraGeralEmpresa (Empresa_mge, Ano_mge, NumMsc_mge) VALUES (32740, 2024, 32740)")
         api.Executar("INSERT INTO PlanoContas (NumMsc_plc, Ano_plc, Conta_plc, ResCnt_plc, Desc_plc) VALUES (32740, 2024, '1.1.37000', '0', 'Caixa'), (32740, 2024, '2.1.37000', '0', 'Participacoes')")
         Dim lancamento = Function(tipo As String, sequencia As Integer, tipoLanc As Integer, conta As String, acao As String, investida As String) $"<Lancamento{tipo}><Empresa>32740</Empresa><Data>2024-01-01</Data><Valor>50</Valor>" &

@@ -54,7 +54,7 @@ Public Class FvsTests
     Public Sub FichaValidadaEAprovada()
         api.Permitir("SQContServicos")
         api.Executar("INSERT INTO RegistroControleServico (Num_ContServ, CodServico_ContServ, Obra_ContServ, Emp_ContServ, Aprovado_ContServ) VALUES (1, 'S29714', 'O2971', 29714, 0)")
-        api.Postar("Fvs/ValidarAporvarFvs", "{""regcontserv_info"":{""num_contserv"":1,""codservico_contserv"":""S29714"",""obra_contserv"":""O2971"",""emp_contserv"":29714,""aprovado_contserv"":1},""usuario_logado"":""""}")
+        api.Postar("Fvs/ValidarAporvarFvs", "{""regcontserv_info"":{""num_contserv"":1,""codservico_contserv"":""S29714"",""obra_contserv"":""O2971"",""emp_contserv"":29714,""aprovado_contserv"":1},""usuario_logado"":""TESTES""}")
         Assert.Equal(1, CInt(api.Executar("SELECT Aprovado_ContServ FROM RegistroControleServico WHERE CodServico_ContServ = 'S29714'")))
     End Sub
 
@@ -69,7 +69,7 @@ Public Class FvsTests
     Public Sub FichaInseridaComOProximoNumero()
         api.Permitir("SQContServicos")
         api.Executar("INSERT INTO RegistroControleServico (Num_ContServ, CodServico_ContServ, Obra_ContServ, Emp_ContServ) VALUES (4, 'S29716', 'O2971', 29716)")
-        api.Postar("Fvs/GravarFvs", "{""acao_registro"":0,""regcontserv_info"":{""codservico_contserv"":""S29716"",""obra_contserv"":""O2971"",""emp_contserv"":29716,""aprovado_contserv"":0,""tipoorigem_contserv"":0},""usuario_logado"":""""}")
+        api.Postar("Fvs/GravarFvs", "{""acao_registro"":0,""regcontserv_info"":{""codservico_contserv"":""S29716"",""obra_contserv"":""O2971"",""emp_contserv"":29716,""aprovado_contserv"":0,""tipoorigem_contserv"":0},""usuario_logado"":""TESTES""}")
         Assert.Equal(2, CInt(api.Executar("SELECT COUNT(*) FROM RegistroControleServico WHERE Emp_ContServ = 29716 AND Num_ContServ IN (4, 5)")))
     End Sub
 
@@ -100,7 +100,7 @@ Public Class FvsTests
         api.Executar("INSERT INTO Contratos (Empresa_cont, Cod_cont, Obra_cont, Objeto_cont) VALUES (29719, 1, 'O2971', 'Alvenaria')")
         api.Executar("INSERT INTO ItensContrato (Empresa_itens, Contrato_itens, Item_itens, Serv_itens, Qtde_itens, Preco_itens) VALUES (29719, 1, 1, 'S29719', 100, 50)")
         api.Executar("INSERT INTO AcompExecContrato (Empresa_aec, Contrato_aec, Cod_aec, Item_aec, Serv_aec, Status_aec) VALUES (29719, 1, 1, 1, 'S29719', 0), (29719, 1, 2, 1, 'S29719', 0), (29719, 1, 3, 1, 'S29719', 1)")
-        Dim painel = JObject.Parse(api.Postar("Fvs/RetornaInfoDashboard", "{""EmpresasObras"":[""29719|O2971""],""Usuario"":""""}"))
+        Dim painel = JObject.Parse(api.Postar("Fvs/RetornaInfoDashboard", "{""EmpresasObras"":[""29719|O2971""],""Usuario"":""TESTES""}"))
         Assert.Equal("2 1 3 1", $"{painel("Abertos")} {painel("Aprovados")} {painel("Servicos")} {painel("Contratos")}")
     End Sub
 
@@ -111,7 +111,7 @@ Public Class FvsTests
         api.Executar("INSERT INTO Obras (Empresa_obr, Cod_obr, Descr_obr) VALUES (29720, 'O2971', 'Obra 29720')")
         api.Executar("INSERT INTO Composicoes (Cod_comp, Descr_comp, Unid_comp) VALUES ('S29720', 'Piso 29720', 'M2')")
         api.Executar("INSERT INTO RegistroControleServico (Num_ContServ, CodServico_ContServ, Obra_ContServ, Emp_ContServ, Aprovado_ContServ, Origem_ContServ) VALUES (1, 'S29720', 'O2971', 29720, 0, ''), (2, 'S29720', 'O2971', 29720, 1, '')")
-        Dim servicos = JObject.Parse(api.Postar("Fvs/RetornaServicos", "{""EmpresasObras"":[""29720|O2971""],""TipoConsulta"":2,""Page"":1,""PageSize"":10,""Usuario"":""""}"))("Lista")
+        Dim servicos = JObject.Parse(api.Postar("Fvs/RetornaServicos", "{""EmpresasObras"":[""29720|O2971""],""TipoConsulta"":2,""Page"":1,""PageSize"":10,""Usuario"":""TESTES""}"))("Lista")
         Assert.Equal({1}, servicos.Select(Function(s) CInt(s("NumeroFVS"))))
     End Sub
 

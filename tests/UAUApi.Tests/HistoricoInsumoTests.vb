@@ -34,7 +34,7 @@ Public Class HistoricoInsumoTests
             api.Executar($"INSERT INTO Dados_Proc (Empresa_proc, Num_Proc, Obra_Proc, CodForn_Proc, Data_Proc) VALUES (31200, {compra.Item1}, '{compra.Item2}', {compra.Item1}, '{data}')")
             api.Executar($"INSERT INTO Itens_Proc (Empresa_item, NumProc_Item, ObraProc_Item, CodInsProc_Item, QtdeProc_Item, ValUnitProc_Item) VALUES (31200, {compra.Item1}, '{compra.Item2}', 'I31200', 4, {compra.Item3})")
         Next
-        api.Executar("INSERT INTO ObrUsr (Emp_uo, Obr_uo, Usr_uo) VALUES (31200, 'H3120', '')")
+        api.Executar("INSERT INTO ObrUsr (Emp_uo, Obr_uo, Usr_uo) VALUES (31200, 'H3120', 'TESTES')")
         api.Executar("INSERT INTO ConfigGerais (Item_cfg, Configuracao_cfg, Valor_cfg) VALUES ('ConfGeral', 'WPermissaoObrasVisualizarProcHistPrecos', 'Sim')")
         Try
             Dim linhas = CType(JArray.Parse(api.Postar("HistoricoInsumo/ConsultaHistoricoInsumo", "{""codigo_empresa"":31200,""codigo_obra"":"""",""codigo_fornecedor"":0," &

@@ -20,7 +20,7 @@ Public Class InadimplenciaRecuperacaoTests
     ''' </summary>
     <Fact>
     Public Sub VendaEmAtrasoAbreRecuperacaoPelaParcelaMaisAtrasada()
-        api.Executar("INSERT INTO ObrUsr (Usr_uo, Emp_uo, Obr_uo) VALUES ('', 2003, 'R2003')")
+        api.Executar("INSERT INTO ObrUsr (Usr_uo, Emp_uo, Obr_uo) VALUES ('TESTES', 2003, 'R2003')")
         api.Executar("INSERT INTO InadimpEtapaGeral (Num_ieg, DiasAtraso_ieg, TituloEtapa_ieg, Descr_ieg, UsrCad_ieg, DataCad_ieg, AtInat_ieg) VALUES (2003, 30, 'Cobrança', 'Ligar ao cliente', '', '2024-01-01', 0)")
         api.Executar("INSERT INTO ContasReceber (NumParc_Prc, Tipo_Prc, NumParcGer_Prc, Empresa_prc, Obra_Prc, NumVend_prc, Data_Prc, Valor_Prc) VALUES (1, 'P', 1, 2003, 'R2003', 2003, '2024-01-10', 1000), (2, 'P', 2, 2003, 'R2003', 2003, '2024-02-10', 1000)")
 
@@ -193,7 +193,7 @@ Public Class InadimplenciaRecuperacaoTests
         api.Executar("INSERT INTO Empresas (Codigo_emp, Desc_emp) VALUES (19600, 'Empresa 19600')")
         api.Executar("INSERT INTO Obras (Empresa_obr, Cod_obr, Descr_obr) VALUES (19600, 'IR19', 'Residencial 19600')")
         api.Executar("INSERT INTO Pessoas (Cod_pes, Nome_pes) VALUES (19600, 'Devedor 19600'), (19601, 'Devedor 19601')")
-        api.Executar("INSERT INTO ObrUsr (Usr_uo, Emp_uo, Obr_uo) VALUES ('', 19600, 'IR19')")
+        api.Executar("INSERT INTO ObrUsr (Usr_uo, Emp_uo, Obr_uo) VALUES ('TESTES', 19600, 'IR19')")
         api.Executar("INSERT INTO ContasReceber (NumParc_Prc, Tipo_Prc, NumParcGer_Prc, Empresa_prc, Obra_Prc, NumVend_prc, Data_Prc, Valor_Prc, Cliente_Prc) VALUES " &
             "(2, 'P', 2, 19600, 'IR19', 19600, '2024-02-10', 100, 19600), (1, 'P', 1, 19600, 'IR19', 19600, '2024-01-10', 100, 19600), (3, 'P', 3, 19600, 'IR19', 19600, '2099-01-10', 100, 19600), " &
             "(1, 'P', 1, 19600, 'IR19', 19601, '2024-03-10', 100, 19601), (1, 'P', 1, 19600, 'IR19', 19602, '2024-03-10', 100, 19601), " &

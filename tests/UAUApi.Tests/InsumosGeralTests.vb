@@ -269,7 +269,7 @@ Public Class InsumosGeralTests
         api.Executar("INSERT INTO InsumosGeral (Cod_ins, Descr_ins, Unid_ins, Preco_ins, AtInat_ins) VALUES ('I13400', 'Cal 13400', 'SC', 10, 0), ('I13401', 'Cal hidratada 13401', 'SC', 12, 0)")
         api.Executar("INSERT INTO Composicoes (Cod_comp, Descr_comp, Unid_comp, Custo_comp, Status_comp) VALUES ('C13400', 'Reboco 13400', 'M2', 'D', 0)")
         api.Executar("INSERT INTO CompInsGeral (Comp_cins, Ins_cins, Coef_cins, Preco_cins, Unid_cins) VALUES ('C13400', 'I13400', 2, 10, 'SC')")
-        api.Executar("UPDATE UsrProg SET Atrib_up = 2 WHERE User_up = '' AND Prog_up = 'OBCOMGER'")
+        api.Executar("UPDATE UsrProg SET Atrib_up = 2 WHERE User_up = 'TESTES' AND Prog_up = 'OBCOMGER'")
         Try
             Dim resposta = api.Cliente.PostAsync("api/v1/InsumosGeral/AtualizarInsumosGeral", New StringContent("{""listaInsumosAtualizar"":[{""codigo"":""I13400"",""codigoInsumoSubstituirNasComposicoes"":""I13401""," &
                 """ComposicoesSubstituir"":[{""codigoComposicao"":""C13400""}]}]}", Text.Encoding.UTF8, "application/json")).Result
@@ -277,7 +277,7 @@ Public Class InsumosGeralTests
             Assert.Contains("As alterações dos insumos nas composições não puderam ser realizadas", resposta.Content.ReadAsStringAsync().Result)
             Assert.Equal("I13400", api.Executar("SELECT Ins_cins FROM CompInsGeral WHERE Comp_cins = 'C13400'"))
         Finally
-            api.Executar("UPDATE UsrProg SET Atrib_up = 126 WHERE User_up = '' AND Prog_up = 'OBCOMGER'")
+            api.Executar("UPDATE UsrProg SET Atrib_up = 126 WHERE User_up = 'TESTES' AND Prog_up = 'OBCOMGER'")
         End Try
     End Sub
 
@@ -330,5 +330,15 @@ Public Class InsumosGeralTests
         api.Postar("InsumosGeral/AtualizarInsumosGeral", "{""listaInsumosAtualizar"":[{""codigo"":""I14510"",""preco"":""0.5"",""unidadesInsumo"":[{""unidade"":""W1452"",""unidadePadrao"":1,""unidadeAtiva"":0}]}]}")
 
         Assert.Equal("W1452 0.5", api.Executar("SELECT Unid_cins + ' ' + CAST(CAST(Preco_cins AS FLOAT) AS VARCHAR) FROM CompInsGeral WHERE Comp_cins = 'C14510'"))
+    End Sub
+
+    ''' <summary>An input put in alone is stored under the signed-in user, who may change inputs (OBINSGER).</summary>
+    <Fact>
+    Public Sub InsumoInseridoPeloUsuarioLogado()
+        api.Permitir("OBINSGER")
+
+        api.Postar("InsumosGeral/InserirInsumosGeral", "{""codigo"":""I99101"",""descricao"":""Areia 99101"",""unidade"":""M3""}")
+
+        Assert.Equal("Areia 99101", api.Executar("SELECT Descr_ins FROM InsumosGeral WHERE Cod_ins = 'I99101'"))
     End Sub
 End Class

@@ -24,7 +24,7 @@ Public Class ManutencaoParcelasTests
     <Fact>
     Public Sub VencimentoMantidoComPermissao()
         api.Permitir("FIDATAPROC")
-        api.Executar("UPDATE UsrProg SET Atrib_up = 382 WHERE User_up = '' AND Prog_up = 'FIDATAPROC'")
+        api.Executar("UPDATE UsrProg SET Atrib_up = 382 WHERE User_up = 'TESTES' AND Prog_up = 'FIDATAPROC'")
         Assert.Contains("2024-07-10", api.Postar("ManutencaoParcelas/ValidarDataVencimento", "{""empresa"":29701,""obra"":""O29701"",""data_vencimento"":""2024-07-10""}"))
     End Sub
 

@@ -224,7 +224,7 @@ Public Class ProcessoPagamentoTests
     ''' </summary>
     <Fact>
     Public Sub FaixaDeValorSugeridaPelosColegasDoDepartamento()
-        api.Executar("INSERT INTO UsrLot (User_ul, Depto_ul) VALUES ('', '27500'), ('U27500', '27500'), ('U27501', '27500'), ('U27502', '27501')")
+        api.Executar("INSERT INTO UsrLot (User_ul, Depto_ul) VALUES ('TESTES', '27500'), ('U27500', '27500'), ('U27501', '27500'), ('U27502', '27501')")
         api.Executar("INSERT INTO Alcada (Empresa_alc, Login_alc, Tipo_alc, Valor_alc) VALUES (27500, '', 14, 900000000000), (27500, 'U27500', 14, 800000000000), " &
                      "(27500, 'U27501', 14, 950000000000), (27500, 'U27502', 14, 850000000000), (27500, 'U27500', 16, 870000000000)")
 
@@ -245,7 +245,7 @@ Public Class ProcessoPagamentoTests
     <Fact>
     Public Sub DepartamentosDoUsuarioListados()
         api.Executar("INSERT INTO Departamentos (Cod_cad, Descr_cad) VALUES ('27504', 'Obras 27504'), ('27505', 'Vendas 27505')")
-        api.Executar("INSERT INTO UsrLot (User_ul, Depto_ul) VALUES ('', '27504'), ('U27505', '27505')")
+        api.Executar("INSERT INTO UsrLot (User_ul, Depto_ul) VALUES ('TESTES', '27504'), ('U27505', '27505')")
 
         Dim departamentos = CType(JArray.Parse(api.Postar("ProcessoPagamento/ConsultarDepartamentosUsuario", "{}"))(0).First, JProperty).Value.Skip(1)
         Assert.Equal("27504 Obras 27504", String.Join("|", departamentos.Where(Function(l) {"27504", "27505"}.Contains(CStr(l("Cod_cad")))).Select(Function(l) $"{l("Cod_cad")} {l("Descr_cad")}")))

@@ -17,7 +17,7 @@ Public Class TerrenoTests
         api.Executar("INSERT INTO OfertaTerreno (CodTerr_Of, Num_Of, CodOfertante_Of, Proposta_Of, TipoProposta_Of, ValorMetro_Of) VALUES ('T8160', 1, 8160, 'Primeira', 0, 100)")
 
         Dim numero = CInt(api.Postar("Terreno/GravarPropostaDoTerreno", "{""info_proposta"":{""codterr_of"":""T8160"",""num_of"":0,""codofertante_of"":8160," &
-            """valormetro_of"":120,""proposta_of"":""Segunda 8160"",""aprovado_of"":0,""tipoproposta_of"":0,""valorproposta_of"":240000},""usuario_logado"":""""}"))
+            """valormetro_of"":120,""proposta_of"":""Segunda 8160"",""aprovado_of"":0,""tipoproposta_of"":0,""valorproposta_of"":240000},""usuario_logado"":""TESTES""}"))
 
         Assert.Equal(2, numero)
         Assert.Equal("Segunda 8160", CStr(api.Executar("SELECT Proposta_Of FROM OfertaTerreno WHERE CodTerr_Of = 'T8160' AND Num_Of = 2")))
@@ -32,7 +32,7 @@ Public Class TerrenoTests
     Public Sub GravaTerrenoComCoordenadasEDesmembramento()
         api.Permitir("VBTERRENO")
         api.Executar("INSERT INTO Pessoas (Cod_pes, Nome_pes) VALUES (19000, 'Corretor 19000')")
-        Dim terreno = Function(codigo As String, area As Integer, extra As String) api.Postar("Terreno/GravarTerreno", "{""login_usuario"":"""",""cod_terreno"":""" & codigo & """,""desc_terreno"":""Gleba " & codigo & """," &
+        Dim terreno = Function(codigo As String, area As Integer, extra As String) api.Postar("Terreno/GravarTerreno", "{""login_usuario"":""TESTES"",""cod_terreno"":""" & codigo & """,""desc_terreno"":""Gleba " & codigo & """," &
             """descdetalhada_terreno"":""Perto do rio"",""area_total"":" & area & ",""area_app"":1500,""qtde_lote"":40,""valormedio_lote"":50000,""cod_responsavel"":19000,""coordenadas"":[[""-16.1"",""-49.1""],[""-16.2"",""-49.2""]]" & extra & "}")
 
         Assert.Equal("""T19000""", terreno("T19000", 10000, ""))
@@ -53,7 +53,7 @@ Public Class TerrenoTests
     Public Sub DesmembramentoSemUnidadeDoLoteNaoEGravado()
         api.Permitir("VBTERRENO")
         api.Executar("INSERT INTO Terreno (Codigo_Terr, Descricao_Terr, Area_Terr, AreaSaldo_Terr) VALUES ('T50000', 'Gleba 50000', 10000, 10000)")
-        api.Postar("Terreno/GravarTerreno", "{""login_usuario"":"""",""cod_terreno"":""T50001"",""desc_terreno"":""Lote 50001"",""descdetalhada_terreno"":""Perto do rio""," &
+        api.Postar("Terreno/GravarTerreno", "{""login_usuario"":""TESTES"",""cod_terreno"":""T50001"",""desc_terreno"":""Lote 50001"",""descdetalhada_terreno"":""Perto do rio""," &
             """area_total"":4000,""unidarea_total"":""m2"",""codigo_origem"":""T50000"",""coordenadas"":[]}")
 
         Assert.Equal(0, CInt(api.Executar("SELECT COUNT(*) FROM Terreno WHERE Codigo_Terr = 'T50001'")))
@@ -71,7 +71,7 @@ Public Class TerrenoTests
         api.Executar("INSERT INTO Terreno (Codigo_Terr, Descricao_Terr) VALUES ('T19010', 'Gleba 19010')")
         api.Executar("INSERT INTO OfertaTerreno (CodTerr_Of, Num_Of, CodOfertante_Of, Proposta_Of, TipoProposta_Of, ValorMetro_Of, Aprovado_Of) VALUES ('T19010', 1, 19010, 'Primeira', 0, 100, 0), ('T19010', 2, 19010, 'Segunda', 0, 120, 0)")
         Dim chave = Function(num As Integer) "{""codigo_terreno"":""T19010"",""numero_proposta"":" & num & "}"
-        Dim excluir = Function(num As Integer) api.Postar("Terreno/ExcluirPropostaDoTerreno", "{""info_proposta"":{""codterr_of"":""T19010"",""num_of"":" & num & "},""usuario_logado"":""""}")
+        Dim excluir = Function(num As Integer) api.Postar("Terreno/ExcluirPropostaDoTerreno", "{""info_proposta"":{""codterr_of"":""T19010"",""num_of"":" & num & "},""usuario_logado"":""TESTES""}")
 
         Assert.Equal("1 Primeira Ofertante 19010|2 Segunda Ofertante 19010", String.Join("|", JArray.Parse(api.Postar("Terreno/ConsultarPropostaPorCodigoTerreno", "{""codigo_terreno"":""T19010""}"))(0)("Terreno").Skip(1).
             Select(Function(l) $"{l("Num_Of")} {l("Proposta_Of")} {l("Nome_pes")}")))
@@ -107,7 +107,7 @@ Public Class TerrenoTests
         api.Executar("INSERT INTO Pessoas (Cod_pes, Nome_pes) VALUES (31630, 'Ofertante 31630')")
         api.Executar("INSERT INTO Terreno (Codigo_Terr, Descricao_Terr) VALUES ('T31630', 'Gleba 31630')")
         Dim gravar = Function(descricao As String) api.Postar("Terreno/GravarPropostaDoTerreno", "{""info_proposta"":{""codterr_of"":""T31630"",""num_of"":0,""codofertante_of"":31630," &
-            """valormetro_of"":120,""proposta_of"":""" & descricao & """,""aprovado_of"":0,""tipoproposta_of"":0,""valorproposta_of"":240000},""usuario_logado"":""""}")
+            """valormetro_of"":120,""proposta_of"":""" & descricao & """,""aprovado_of"":0,""tipoproposta_of"":0,""valorproposta_of"":240000},""usuario_logado"":""TESTES""}")
 
         Assert.Equal("0", gravar(""))
         Assert.Equal(0, CInt(api.Executar("SELECT COUNT(*) FROM OfertaTerreno WHERE CodTerr_Of = 'T31630'")))
@@ -127,7 +127,7 @@ Public Class TerrenoTests
         api.Executar("DELETE FROM NumControl WHERE Chave_Nc = 'TERRENOWEB'")
         api.Executar("INSERT INTO NumControl (Chave_Nc, UltimoNum_Nc) VALUES ('TERRENOWEB', 31810), ('TERRENOWEBL31', 7)")
         api.Executar("INSERT INTO Terreno (Codigo_Terr, Descricao_Terr) VALUES ('31811', 'Gleba manual'), ('L318', 'Gleba manual')")
-        Dim gravar = Function() api.Postar("Terreno/GravarTerreno", "{""login_usuario"":"""",""cod_terreno"":"""",""desc_terreno"":""Gleba web"",""descdetalhada_terreno"":""Perto da via"",""area_total"":1000,""area_app"":100," &
+        Dim gravar = Function() api.Postar("Terreno/GravarTerreno", "{""login_usuario"":""TESTES"",""cod_terreno"":"""",""desc_terreno"":""Gleba web"",""descdetalhada_terreno"":""Perto da via"",""area_total"":1000,""area_app"":100," &
             """qtde_lote"":4,""valormedio_lote"":50000,""cod_responsavel"":31810,""coordenadas"":[]}")
 
         Assert.Equal("""31812""", gravar())
@@ -151,7 +151,7 @@ Public Class TerrenoTests
         api.Executar("INSERT INTO Terreno (Codigo_Terr, Descricao_Terr) VALUES ('T31990', 'Gleba 31990')")
         api.Executar("INSERT INTO EstagioGeralTerreno (Codigo_EstGTerr, Descricao_EstGTerr, AtInat_EstGTerr, Tipo_EstGTerr) VALUES ('E31990', 'Proposta aprovada', 0, 5)")
         Dim gravar = Function(num As Integer, aprovado As Integer) CInt(api.Postar("Terreno/GravarPropostaDoTerreno", "{""info_proposta"":{""codterr_of"":""T31990"",""num_of"":" & num & ",""codofertante_of"":31990," &
-            """valormetro_of"":120,""proposta_of"":""Proposta 31990"",""aprovado_of"":" & aprovado & ",""tipoproposta_of"":0,""valorproposta_of"":240000},""usuario_logado"":""""}"))
+            """valormetro_of"":120,""proposta_of"":""Proposta 31990"",""aprovado_of"":" & aprovado & ",""tipoproposta_of"":0,""valorproposta_of"":240000},""usuario_logado"":""TESTES""}"))
         Try
             Dim numero = gravar(0, 1)
             Assert.Equal("E31990 5", CStr(api.Executar("SELECT CodEstagio_EstTerr + ' ' + CAST(Tipo_EstTerr AS VARCHAR(3)) FROM EstagioTerreno WHERE CodTerr_EstTerr = 'T31990'")))
@@ -170,7 +170,7 @@ Public Class TerrenoTests
         api.Executar("INSERT INTO Terreno (Codigo_Terr, Descricao_Terr) VALUES ('T50050', 'Gleba 50050')")
 
         Assert.Equal("0", api.Postar("Terreno/GravarPropostaDoTerreno", "{""info_proposta"":{""codterr_of"":""T50050"",""num_of"":0,""codofertante_of"":50050," &
-            """valormetro_of"":0,""proposta_of"":""Sem metro"",""aprovado_of"":0,""tipoproposta_of"":0,""valorproposta_of"":240000},""usuario_logado"":""""}"))
+            """valormetro_of"":0,""proposta_of"":""Sem metro"",""aprovado_of"":0,""tipoproposta_of"":0,""valorproposta_of"":240000},""usuario_logado"":""TESTES""}"))
         Assert.Equal(0, CInt(api.Executar("SELECT COUNT(*) FROM OfertaTerreno WHERE CodTerr_Of = 'T50050'")))
     End Sub
 
@@ -185,7 +185,7 @@ Public Class TerrenoTests
             "('T25640', 'Gleba 25640', 1000, 1000, 'ANA', '2024-01-01'), ('T25641', 'Gleba 25641', 2000, 2000, 'ANA', '2024-01-02')")
         api.Executar("INSERT INTO CoordenadasTerreno (Codigo_CoorTerr, NumSeq_CoorTerr, Latitude_CoorTerr, Longitude_CoorTerr) VALUES ('T25640', 1, '-16.1', '-49.1'), ('T25641', 1, '-16.3', '-49.3')")
 
-        Assert.Equal("""T25640""", api.Postar("Terreno/GravarTerreno", "{""login_usuario"":"""",""cod_terreno"":""T25640"",""desc_terreno"":""Gleba nova 25640"",""descdetalhada_terreno"":""Perto do rio""," &
+        Assert.Equal("""T25640""", api.Postar("Terreno/GravarTerreno", "{""login_usuario"":""TESTES"",""cod_terreno"":""T25640"",""desc_terreno"":""Gleba nova 25640"",""descdetalhada_terreno"":""Perto do rio""," &
             """area_total"":3000,""area_app"":500,""qtde_lote"":10,""valormedio_lote"":20000,""coordenadas"":[[""-17.2"",""-50.2""],[""-17.3"",""-50.3""]]}"))
 
         Assert.Equal("Gleba nova 25640 2500 200000 ANA 2024-01-01", CStr(api.Executar("SELECT Descricao_Terr + ' ' + CAST(CAST(AreaSaldo_Terr AS INT) AS VARCHAR(10)) + ' ' + CAST(CAST(ValorVGV_Terr AS INT) AS VARCHAR(10)) + ' ' + " &
@@ -202,12 +202,12 @@ Public Class TerrenoTests
         api.Permitir("VBTERRENO")
         api.Executar("INSERT INTO Terreno (Codigo_Terr, Descricao_Terr, Area_Terr, AreaSaldo_Terr) VALUES ('T67000', 'Gleba 67000', 1000, 1000)")
         api.Executar("INSERT INTO CoordenadasTerreno (Codigo_CoorTerr, NumSeq_CoorTerr, Latitude_CoorTerr, Longitude_CoorTerr) VALUES ('T67000', 1, '-16.1', '-49.1')")
-        api.Executar("UPDATE UsrProg SET Atrib_up = 110 WHERE User_up = '' AND Prog_up = 'VBTERRENO'")
+        api.Executar("UPDATE UsrProg SET Atrib_up = 110 WHERE User_up = 'TESTES' AND Prog_up = 'VBTERRENO'")
         Try
-            api.Postar("Terreno/GravarTerreno", "{""login_usuario"":"""",""cod_terreno"":""T67000"",""desc_terreno"":""Gleba 67000"",""descdetalhada_terreno"":""Perto do rio""," &
+            api.Postar("Terreno/GravarTerreno", "{""login_usuario"":""TESTES"",""cod_terreno"":""T67000"",""desc_terreno"":""Gleba 67000"",""descdetalhada_terreno"":""Perto do rio""," &
                 """area_total"":1000,""coordenadas"":[[""-17.2"",""-50.2""]]}")
         Finally
-            api.Executar("UPDATE UsrProg SET Atrib_up = 126 WHERE User_up = '' AND Prog_up = 'VBTERRENO'")
+            api.Executar("UPDATE UsrProg SET Atrib_up = 126 WHERE User_up = 'TESTES' AND Prog_up = 'VBTERRENO'")
         End Try
 
         Assert.Equal("-16.1 -49.1", CStr(api.Executar("SELECT Latitude_CoorTerr + ' ' + Longitude_CoorTerr FROM CoordenadasTerreno WHERE Codigo_CoorTerr = 'T67000'")))
@@ -224,7 +224,7 @@ Public Class TerrenoTests
         api.Executar("INSERT INTO Terreno (Codigo_Terr, Descricao_Terr, Area_Terr, AreaSaldo_Terr, Numvtwf_Terr) VALUES ('T16601', 'Gleba 16601', 1000, 1000, 16600)")
         api.Executar("INSERT INTO VinculoTabelaWorkFlow (Num_vtwf, Tipo_vtwf) VALUES (16600, 0)")
 
-        api.Postar("Terreno/GravarTerreno", "{""login_usuario"":"""",""cod_terreno"":""T16600"",""desc_terreno"":""Gleba 16600"",""descdetalhada_terreno"":""Perto do rio""," &
+        api.Postar("Terreno/GravarTerreno", "{""login_usuario"":""TESTES"",""cod_terreno"":""T16600"",""desc_terreno"":""Gleba 16600"",""descdetalhada_terreno"":""Perto do rio""," &
             """area_total"":1000,""numvt_wf"":16600,""codigo_categ"":"""",""coordenadas"":[]}")
 
         Assert.Equal(1, CInt(api.Executar("SELECT COUNT(*) FROM VinculoTabelaWorkFlow WHERE Num_vtwf = 16600")))

@@ -12,7 +12,7 @@ Public Class TipoCombustivelTests
         api.Permitir("PTTIPOCOMBUSTIVEL")
         For Each descricao In {"Gasolina", "Etanol"}
             api.Postar("TipoCombustivel/GravarDadosTipoCombustivel",
-                "{""infotipo_comb"":{""Codigo_TComb"":""T8000"",""Descricao_TComb"":""" & descricao & """},""usuario_logado"":""""}")
+                "{""infotipo_comb"":{""Codigo_TComb"":""T8000"",""Descricao_TComb"":""" & descricao & """},""usuario_logado"":""TESTES""}")
         Next
 
         Assert.Equal("Etanol", CStr(api.Executar("SELECT Descricao_TComb FROM TipoCombustivel WHERE Codigo_TComb = 'T8000'")))
@@ -26,8 +26,8 @@ Public Class TipoCombustivelTests
         api.Executar("INSERT INTO TipoCombustivel (Codigo_TComb, Descricao_TComb) VALUES ('C1100', 'Gas'), ('C1101', 'Diesel')")
         api.Executar("INSERT INTO CombEquipamento (NumPatEqu_Cequ, CodTComb_Cequ) VALUES (11001, 'C1101')")
 
-        Assert.Equal("""""", api.Postar("TipoCombustivel/ExcluirTipoCombustivel", "{""codigotipo_comb"":""C1100"",""usuario_logado"":""""}"))
-        Assert.Contains("equipamento", api.Postar("TipoCombustivel/ExcluirTipoCombustivel", "{""codigotipo_comb"":""C1101"",""usuario_logado"":""""}"))
+        Assert.Equal("""""", api.Postar("TipoCombustivel/ExcluirTipoCombustivel", "{""codigotipo_comb"":""C1100"",""usuario_logado"":""TESTES""}"))
+        Assert.Contains("equipamento", api.Postar("TipoCombustivel/ExcluirTipoCombustivel", "{""codigotipo_comb"":""C1101"",""usuario_logado"":""TESTES""}"))
 
         Assert.Equal(0, CInt(api.Executar("SELECT COUNT(*) FROM TipoCombustivel WHERE Codigo_TComb = 'C1100'")))
         Assert.Equal(1, CInt(api.Executar("SELECT COUNT(*) FROM TipoCombustivel WHERE Codigo_TComb = 'C1101'")))
@@ -48,7 +48,7 @@ Public Class TipoCombustivelTests
     Public Sub ValidarExclusaoDizQuantosEquipamentosUsamOTipo()
         api.Permitir("PTTIPOCOMBUSTIVEL")
         api.Executar("INSERT INTO CombEquipamento (NumPatEqu_Cequ, CodTComb_Cequ) VALUES (22080, 'V2208'), (22081, 'V2208'), (22082, 'W2208')")
-        Dim validar = Function(codigo As String) api.Postar("TipoCombustivel/ValidarExclusãoTipoCombustivel", $"{{""codigotipo_comb"":""{codigo}"",""usuario_logado"":""""}}")
+        Dim validar = Function(codigo As String) api.Postar("TipoCombustivel/ValidarExclusãoTipoCombustivel", $"{{""codigotipo_comb"":""{codigo}"",""usuario_logado"":""TESTES""}}")
 
         Assert.Contains("Existem equipamentos", validar("V2208"))
         Assert.Contains("Existe um equipamento", validar("W2208"))
