@@ -80,7 +80,7 @@ Public Class AtendimentoTests
         Assert.Equal("false", api.Postar("Atendimento/AlterarResponsPend", "{""num_pend"":14001,""quem_r"":""antes14"",""qdo_l"":""2026-04-01T09:00:00"",""novo_resp"":""depois14""}"))
     End Sub
 
-    ''' <summary>GerarPendencia writes a pendency for a UAU user, launched today by the API's login, and answers its number; an unknown user and an inactive one (Status_usr 1) get no pendency.</summary>
+    ''' <summary>GerarPendencia writes a pendency for a UAU user, launched today by the signed-in user, and answers its number; an unknown user and an inactive one (Status_usr 1) get no pendency.</summary>
     <Fact>
     Public Sub GeraPendenciaParaUmUsuario()
         api.Permitir("GEPENDEN")
@@ -91,7 +91,7 @@ Public Class AtendimentoTests
 
         Dim texto = api.Postar("Atendimento/GerarPendencia", pedido("dest14"))
         Assert.True(JObject.Parse(texto).Value(Of Boolean)("Sucesso"), texto)
-        Dim num = api.Executar("SELECT Num_pen FROM Pendencia WHERE QuemR_Pen = 'dest14' AND QuemL_pen = '' AND Desc_pen = 'Conferir medicao 14000' AND CodCateg_pen = 'PD14000' AND DtPrev_pen = '2026-05-20'")
+        Dim num = api.Executar("SELECT Num_pen FROM Pendencia WHERE QuemR_Pen = 'dest14' AND QuemL_pen = 'TESTES' AND Desc_pen = 'Conferir medicao 14000' AND CodCateg_pen = 'PD14000' AND DtPrev_pen = '2026-05-20'")
         Assert.NotNull(num)
         Assert.Contains(CStr(num), texto)
 
@@ -251,8 +251,8 @@ Public Class AtendimentoTests
     <Fact>
     Public Sub PendenciasDoUsuarioDaApi()
         api.Executar("INSERT INTO Pendencia (QuemR_Pen, QdoL_pen, Num_pen, Desc_pen, QuemL_pen, DtPrev_pen, Status_pen, ComEmail_pen, NumDoc_pen, Empresa_pen) VALUES " &
-            "('', '2026-10-14 08:00:00', 1, 'Marco 14010', 'lanc14', '2031-03-31 14:00:00', 0, 0, '', 1), ('', '2026-10-14 08:00:00', 2, 'Abril 14011', 'lanc14', '2031-04-01', 0, 0, '', 1), " &
-            "('', '2026-10-14 08:00:00', 3, 'Resolvida 14012', 'lanc14', '2031-03-12', 1, 0, '', 1)")
+            "('TESTES', '2026-10-14 08:00:00', 1, 'Marco 14010', 'lanc14', '2031-03-31 14:00:00', 0, 0, '', 1), ('TESTES', '2026-10-14 08:00:00', 2, 'Abril 14011', 'lanc14', '2031-04-01', 0, 0, '', 1), " &
+            "('TESTES', '2026-10-14 08:00:00', 3, 'Resolvida 14012', 'lanc14', '2031-03-12', 1, 0, '', 1)")
         Dim minhas = Function(rota As String, corpo As String) String.Join("|", JArray.Parse(api.Postar("Atendimento/" & rota, corpo))(0)("Pendencia").Skip(1).
             Select(Function(l) CStr(l("Desc_pen"))).Where(Function(d) d.EndsWith(" 14010") OrElse d.EndsWith(" 14011") OrElse d.EndsWith(" 14012")).OrderBy(Function(d) d))
 

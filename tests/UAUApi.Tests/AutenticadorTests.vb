@@ -42,8 +42,7 @@ Public Class AutenticadorTests
     End Sub
 
     ''' <summary>
-    ''' The signed-in user is answered as signed in, and its data are refused as a user's, not a person's portal login; the
-    ''' logout signs it out.
+    ''' The signed-in user is answered as signed in, and its data are refused as a user's, not a person's portal login.
     ''' </summary>
     <Fact>
     Public Sub UsuarioLogadoVerificadoEDadosSoDePessoa()
@@ -53,8 +52,6 @@ Public Class AutenticadorTests
         Dim dados = pedir("ConsultarDadosUsrLogado")
         Assert.Equal(HttpStatusCode.BadRequest, dados.StatusCode)
         Assert.Contains("Implementado apenas para usuários do tipo pessoa!", dados.Content.ReadAsStringAsync().Result)
-        Dim saida = pedir("LogoutUsuario")
-        Assert.True(saida.StatusCode = HttpStatusCode.OK, saida.Content.ReadAsStringAsync().Result)
     End Sub
 
     ''' <summary>

@@ -193,7 +193,7 @@ Public Class BoletoServicesTests
             api.Executar($"INSERT INTO Boleto (SeuNum_Bol, Banco_Bol, DataGera_Bol, OrigemBoleto_bol) VALUES ({boleto.Item1}, 32763, '{boleto.Item2}', 1)")
             api.Executar($"INSERT INTO PropostaRecebAuto (NumProp_rea, TipoPpar_rea, NumParcPpar_rea, NumParcGerPpar_rea, SeuNum_rea, Banco_rea, Status_rea) VALUES (65000, 'P', 1, 1, {boleto.Item1}, 32763, 0)")
         Next
-        api.Executar("INSERT INTO PropostaRecebAutoConfirmado (NumProp_rea, TipoPpar_rea, NumParcPpar_rea, NumParcGerPpar_rea, SeuNum_rea, Banco_rea, Status_rea, UsrCad_rea, OcorrenciaExclusao_rea) VALUES (65000, 'P', 1, 1, 65001, 32763, 0, '', 0)")
+        api.Executar("INSERT INTO PropostaRecebAutoConfirmado (NumProp_rea, TipoPpar_rea, NumParcPpar_rea, NumParcGerPpar_rea, SeuNum_rea, Banco_rea, Status_rea, UsrCad_rea, OcorrenciaExclusao_rea) VALUES (65000, 'P', 1, 1, 65001, 32763, 0, 'TESTES', 0)")
 
         api.Postar("BoletoServices/ObterLinhaDigitavel", "{""codigode_barras"":""00193373700000001000500940144816060680935031""}")
         Assert.Equal(0, CInt(api.Executar("SELECT COUNT(*) FROM PropostaRecebAuto WHERE SeuNum_rea = 65002 AND Banco_rea = 32763")))

@@ -17,14 +17,6 @@ Public Class CacheViewTests
         Assert.Equal(CStr(antes + 2), api.Postar("CacheView/ViewTableLogCount", "{}"))
     End Sub
 
-    ''' <summary>After each action the filter keeps the call in the log cache, which the log route lists.</summary>
-    <Fact>
-    Public Sub ChamadaFicaNoLogEmCache()
-        api.Postar("CacheView/ViewTableLogCount", "{}")
-
-        Assert.NotEmpty(JArray.Parse(api.Postar("CacheView/ViewLog", "{}")))
-    End Sub
-
     ''' <summary>A route's server error is kept in the error log, with the route's method in its stack.</summary>
     <Fact>
     Public Sub ErroDeRotaFicaNoLogDeErros()

@@ -30,7 +30,7 @@ Public Class ClienteApiTests
         api.Executar("INSERT INTO CombEquipamento (NumPatEqu_Cequ, CodTComb_Cequ) VALUES (87110, 'V4211')")
         Dim tipos = Cliente(Function(uri, token) New Global.UAUApi.Client.wsTipoCombustivel.wsTipoCombustivel(uri, token))
 
-        Assert.Contains("Existe um equipamento", tipos.ValidarExclusãoTipoCombustivel("V4211", ""))
+        Assert.Contains("Existe um equipamento", tipos.ValidarExclusãoTipoCombustivel("V4211", ApiFixture.Usuario))
     End Sub
 
     ''' <summary>A work read by its key comes back with its row, in the one table the route answers.</summary>
@@ -77,7 +77,7 @@ Public Class ClienteApiTests
         api.Executar("INSERT INTO Equipamento (NumPat_Equ, TipoControle_Equ, CodCatEqu_Equ) VALUES (86146, 0, 86146)")
         Dim categorias = Cliente(Function(uri, token) New Global.UAUApi.Client.wsCategoriaEquipamento.wsCategoriaEquipamento(uri, token))
 
-        Assert.Contains("Existe um equipamento", categorias.ValidarExclusãoDados("86146", ""))
+        Assert.Contains("Existe um equipamento", categorias.ValidarExclusãoDados("86146", ApiFixture.Usuario))
     End Sub
 
     ''' <summary>The equipment colour's deletion check reaches its route (written with "ã") and answers why a colour in use stays.</summary>
@@ -87,7 +87,7 @@ Public Class ClienteApiTests
         api.Executar("INSERT INTO Equipamento (NumPat_Equ, TipoControle_Equ, CodCorEqu_Equ) VALUES (86147, 0, 86147)")
         Dim cores = Cliente(Function(uri, token) New Global.UAUApi.Client.wsCorEquipamento.wsCorEquipamento(uri, token))
 
-        Assert.Contains("Existe um equipamento", cores.ValidarExclusãoDados("86147", ""))
+        Assert.Contains("Existe um equipamento", cores.ValidarExclusãoDados("86147", ApiFixture.Usuario))
     End Sub
 
     ''' <summary>An input put into a composition through the client, then altered through it, keeps the coefficient and price last sent.</summary>

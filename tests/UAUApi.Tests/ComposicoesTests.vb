@@ -190,8 +190,9 @@ Public Class ComposicoesTests
     <Fact>
     Public Sub ComposicaoInseridaPeloUsuarioLogado()
         api.Permitir("OBCOMGER")
+        api.Executar("INSERT INTO Unidade (Cod_Un, Descricao_Un, AtInat_Un) VALUES ('U9102', 'Metro quadrado', 0)")
 
-        api.Postar("Composicoes/InserirComposicoes", "{""codigo"":""C99102"",""descricao"":""Piso 99102"",""unidade"":""M2"",""tipoCusto"":""D""}")
+        api.Postar("Composicoes/InserirComposicoes", "{""codigo"":""C99102"",""descricao"":""Piso 99102"",""unidade"":""U9102"",""tipoCusto"":""D"",""prodEquipe"":1,""civilPes"":0}")
 
         Assert.Equal("Piso 99102", api.Executar("SELECT Descr_comp FROM Composicoes WHERE Cod_comp = 'C99102'"))
     End Sub

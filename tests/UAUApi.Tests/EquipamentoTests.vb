@@ -16,7 +16,7 @@ Public Class EquipamentoTests
         Dim combustiveis = "[{\""CombEquipamento\"":[{\""Codigo_TComb\"":\""System.String\"",\""Descricao_TComb\"":\""System.String\""},{\""Codigo_TComb\"":\""D2005\"",\""Descricao_TComb\"":\""Diesel\""}]}]"
 
         Dim texto = api.Postar("Equipamento/GravarDadosEquipamento", "{""info_equipamento"":{""numpat_equ"":2005,""tipocontrole_equ"":true," &
-            """usralt_equ"":"""",""placa_equ"":""ABC2005""},""datasettipo_combustivel_json"":""" & combustiveis & """}")
+            """usralt_equ"":""TESTES"",""placa_equ"":""ABC2005""},""datasettipo_combustivel_json"":""" & combustiveis & """}")
 
         Assert.Equal("""""", texto)
         Assert.Equal("ABC2005", api.Executar("SELECT Placa_Equ FROM Equipamento WHERE NumPat_Equ = 2005"))
@@ -133,7 +133,7 @@ Public Class EquipamentoTests
         Dim combustiveis = "[{\""CombEquipamento\"":[{\""Codigo_TComb\"":\""System.String\"",\""Descricao_TComb\"":\""System.String\""}]}]"
 
         Dim texto = api.Postar("Equipamento/GravarDadosEquipamento", "{""info_equipamento"":{""numpat_equ"":29570,""tipocontrole_equ"":true," &
-            """usralt_equ"":"""",""placa_equ"":""NEW2957""},""datasettipo_combustivel_json"":""" & combustiveis & """}")
+            """usralt_equ"":""TESTES"",""placa_equ"":""NEW2957""},""datasettipo_combustivel_json"":""" & combustiveis & """}")
 
         Assert.Equal("""""", texto)
         Assert.Equal("NEW2957", api.Executar("SELECT Placa_Equ FROM Equipamento WHERE NumPat_Equ = 29570"))

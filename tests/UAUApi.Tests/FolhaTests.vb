@@ -97,7 +97,7 @@ Public Class FolhaTests
         Dim recusas = JArray.Parse(api.Postar("Folha/GravarAlocacaoMaoObra", "{""ListaAlocacao"":[{""CodEmpresaLotacao"":32767,""Matricula"":""70000""," &
             """MesFolha"":""2024-05-17"",""CodEmpresaAlocacao"":32767,""CodObraAlocacao"":""AM7"",""QtdeAlocada"":10}]}"))
 
-        Assert.Equal({"70000 O usuário  não tem acesso a empresa de rateio 32767 e obra de rateio AM7."}, recusas.Select(Function(r) $"{r("Matricula")} {String.Join("|", r("Motivo"))}"))
+        Assert.Equal({"70000 O usuário TESTES não tem acesso a empresa de rateio 32767 e obra de rateio AM7."}, recusas.Select(Function(r) $"{r("Matricula")} {String.Join("|", r("Motivo"))}"))
         Assert.Equal(0, CInt(api.Executar("SELECT COUNT(*) FROM CapRhAlocacao WHERE NumCapRh_CapRhAloc = 70000")))
     End Sub
 

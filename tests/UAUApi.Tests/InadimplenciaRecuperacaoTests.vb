@@ -239,8 +239,8 @@ Public Class InadimplenciaRecuperacaoTests
     End Sub
 
     ''' <summary>
-    ''' A recovery's stage saved again under its number is changed in place: finished (1) with the end date sent and the API's
-    ''' login as the one who finished it, and the description sent in place of the general stage's.
+    ''' A recovery's stage saved again under its number is changed in place: finished (1) with the end date sent and the signed-in
+    ''' user as the one who finished it, and the description sent in place of the general stage's.
     ''' </summary>
     <Fact>
     Public Sub EtapaDaRecuperacaoRegravadaEFinalizada()
@@ -248,7 +248,7 @@ Public Class InadimplenciaRecuperacaoTests
 
         Assert.Equal("1", api.Postar("InadimplenciaRecuperacao/GravarInadimpEtapa", "{""codigo_recup"":31920,""codigoetapa_recup"":1,""codigoetapa_geral"":31920,""descricao"":""Carta registrada""," &
                                      """data_inicio"":""2024-01-01"",""data_fim"":""2024-02-10"",""ativo_inativo"":1,""usuario_responsavel"":""ANA"",""pendente"":0}"))
-        Assert.Equal("1 Carta registrada 2024-02-10 ", CStr(api.Executar("SELECT CAST(AtInat_ine AS VARCHAR) + ' ' + Descr_ine + ' ' + CONVERT(VARCHAR(10), DataFim_ine, 120) + ' ' + UsrFinalizou_ine " &
+        Assert.Equal("1 Carta registrada 2024-02-10 TESTES", CStr(api.Executar("SELECT CAST(AtInat_ine AS VARCHAR) + ' ' + Descr_ine + ' ' + CONVERT(VARCHAR(10), DataFim_ine, 120) + ' ' + UsrFinalizou_ine " &
                                      "FROM InadimpEtapa WHERE NumIep_ine = 31920 AND Num_ine = 1")))
         Assert.Equal(1, CInt(api.Executar("SELECT COUNT(*) FROM InadimpEtapa WHERE NumIep_ine = 31920")))
     End Sub

@@ -332,12 +332,14 @@ Public Class InsumosGeralTests
         Assert.Equal("W1452 0.5", api.Executar("SELECT Unid_cins + ' ' + CAST(CAST(Preco_cins AS FLOAT) AS VARCHAR) FROM CompInsGeral WHERE Comp_cins = 'C14510'"))
     End Sub
 
-    ''' <summary>An input put in alone is stored under the signed-in user, who may change inputs (OBINSGER).</summary>
+    ''' <summary>An input put in alone is stored, its permission checked for the signed-in user, who may change inputs (OBINSGER).</summary>
     <Fact>
     Public Sub InsumoInseridoPeloUsuarioLogado()
         api.Permitir("OBINSGER")
+        api.Executar("INSERT INTO Unidade (Cod_Un, Descricao_Un, AtInat_Un) VALUES ('U9101', 'Metro cubico', 0)")
+        api.Executar("INSERT INTO ConfigGerais (Item_cfg, Configuracao_cfg, Valor_cfg) SELECT 'ConfGeral', 'WPreUnitCasasDec', '4' WHERE NOT EXISTS (SELECT 1 FROM ConfigGerais WHERE Item_cfg = 'ConfGeral' AND Configuracao_cfg = 'WPreUnitCasasDec')")
 
-        api.Postar("InsumosGeral/InserirInsumosGeral", "{""codigo"":""I99101"",""descricao"":""Areia 99101"",""unidade"":""M3""}")
+        api.Postar("InsumosGeral/InserirInsumosGeral", "{""codigo"":""I99101"",""descricao"":""Areia 99101"",""unidade"":""U9101"",""usuario"":""ANA""}")
 
         Assert.Equal("Areia 99101", api.Executar("SELECT Descr_ins FROM InsumosGeral WHERE Cod_ins = 'I99101'"))
     End Sub

@@ -246,17 +246,17 @@ Public Class OrcamentoTests
     End Sub
 
     ''' <summary>
-    ''' Altering a budget service takes the signed-in user, which the API without its sign-in handler can't give: the change is
-    ''' refused for want of a user and the quantity stays.
+    ''' Altering a budget service takes the signed-in user, who passes the route's check for one; the change then stops on
+    ''' the stand-in (no current record) and the quantity stays.
     ''' </summary>
     <Fact>
-    Public Sub AlterarServicoSemUsuarioLogadoERecusado()
+    Public Sub AlterarServicoComUsuarioLogadoPassaDaChecagemDoUsuario()
+        api.Permitir("OBORCOBR")
         api.Executar("INSERT INTO Planilha (Empresa_pla, Obra_pla, NumOrca_pla, Serv_pla, Item_pla, Qdade_pla) VALUES (22820, 'O2282', 1, 'S1', '01', 7)")
 
         Dim resposta = api.Cliente.PostAsync("api/v1/Orcamento/AlterarServicoOrcamento", New StringContent(
             "{""empresa"":22820,""obra"":""O2282"",""numOrcamento"":1,""item"":""01"",""servico"":""S1"",""usuario"":""API"",""quantidade"":9}", Text.Encoding.UTF8, "application/json")).Result
-        Assert.Equal(Net.HttpStatusCode.BadRequest, resposta.StatusCode)
-        Assert.Contains("O usuário deve ser informado.", resposta.Content.ReadAsStringAsync().Result)
+        Assert.DoesNotContain("O usuário deve ser informado.", resposta.Content.ReadAsStringAsync().Result)
         Assert.Equal(7, CInt(api.Executar("SELECT Qdade_pla FROM Planilha WHERE Empresa_pla = 22820")))
     End Sub
 

@@ -193,7 +193,7 @@ Public Class PessoasTests
     ''' <summary>The signed-in customer's password change refused by the component (data locked under the LGPD) is answered with its message, not as done.</summary>
     <Fact>
     Public Sub SenhaDoClienteRecusadaPeloComponenteNaoEDadaComoAlterada()
-        api.Executar("INSERT INTO Pessoas (Cod_pes, Nome_pes, Tipo_pes, Login_pes, BloqueioLgpd_Pes) VALUES (60200, 'Rita Sales', 0, '', 1)")
+        api.Executar("INSERT INTO Pessoas (Cod_pes, Nome_pes, Tipo_pes, Login_pes, BloqueioLgpd_Pes) VALUES (60200, 'Rita Sales', 0, 'TESTES', 1)")
         Try
             Dim resposta = api.Cliente.PostAsync("api/v1/Pessoas/AlterarSenhaCliente", New StringContent(
                 "{""codigo_cliente"":60200,""senha"":""123456""}", Text.Encoding.UTF8, "application/json")).Result.Content.ReadAsStringAsync().Result
@@ -203,15 +203,14 @@ Public Class PessoasTests
         End Try
     End Sub
 
-    ''' <summary>Portal credentials are not created when the sign-in carried no site user, and the person's login stays unset.</summary>
+    ''' <summary>Portal credentials asked by a signed-in user are created for the person of the CPF, birth date and e-mail sent.</summary>
     <Fact>
-    Public Sub CredenciaisDoPortalSemUsuarioDoSiteSaoRecusadas()
-        api.Executar("INSERT INTO Pessoas (Cod_pes, Nome_pes, Tipo_pes, Cpf_pes, DtNasc_pes) VALUES (10052, 'Ivo Neri', 0, '52998224725', '1990-01-02')")
+    Public Sub CredenciaisDoPortalCriadasComUsuarioLogado()
+        api.Executar("INSERT INTO Pessoas (Cod_pes, Nome_pes, Tipo_pes, Cpf_pes, DtNasc_pes, Email_pes) VALUES (10052, 'Ivo Neri', 0, '46312285049', '1990-01-02', 'ivo@exemplo.com.br')")
 
-        Dim recusada = api.Cliente.PostAsync("api/v1/Pessoas/CriarCredenciaisUAUWeb", New StringContent(
-            "{""CPF"":""52998224725"",""DataNascimento"":""1990-01-02"",""Login"":""ivo.neri10052"",""Senha"":""123456"",""Email"":""ivo@exemplo.com.br""}", Text.Encoding.UTF8, "application/json")).Result
-        Assert.Contains("Não foi fornecido UsuarioUAUSite válido na autenticação.", recusada.Content.ReadAsStringAsync().Result)
-        Assert.Equal(0, CInt(api.Executar("SELECT COUNT(*) FROM Pessoas WHERE Cod_pes = 10052 AND Login_pes IS NOT NULL")))
+        api.Postar("Pessoas/CriarCredenciaisUAUWeb", "{""CPF"":""46312285049"",""DataNascimento"":""1990-01-02"",""Login"":""ivo.neri10052"",""Senha"":""123456"",""Email"":""ivo@exemplo.com.br""}")
+
+        Assert.Equal("ivo.neri10052", api.Executar("SELECT Login_pes FROM Pessoas WHERE Cod_pes = 10052"))
     End Sub
 
     ''' <summary>

@@ -139,7 +139,7 @@ Public Class ProcessoPagamentoTests
     Public Sub ValorDeParcelaConfirmadaOuAcimaDaAlcadaNaoEAprovado()
         api.Permitir("FIV")
         api.Executar("INSERT INTO Empresas (Codigo_emp, Desc_emp) VALUES (31205, 'Empresa 31205')")
-        api.Executar("INSERT INTO Alcada (Empresa_alc, Login_alc, Tipo_alc, Valor_alc) VALUES (31205, '', 14, 500)")
+        api.Executar("INSERT INTO Alcada (Empresa_alc, Login_alc, Tipo_alc, Valor_alc) VALUES (31205, 'TESTES', 14, 500)")
         api.Executar("INSERT INTO Dados_Proc (Empresa_proc, Obra_Proc, Num_Proc, TipoDoc_Proc, Contrato_Proc) VALUES (31205, 'V3120', 1, 1, 0)")
         api.Executar("INSERT INTO Parc_Proc (Empresa_proc, Obra_Proc, Num_Proc, NumParc_Proc, StatusParc_proc, ValorParc_Proc, AcrescParc_Proc, DescParc_Proc, Conf_Proc) VALUES " &
                      "(31205, 'V3120', 1, 1, 1, 100, 0, 0, 'D'), (31205, 'V3120', 1, 2, 0, 1000, 0, 0, 'D')")
@@ -225,7 +225,7 @@ Public Class ProcessoPagamentoTests
     <Fact>
     Public Sub FaixaDeValorSugeridaPelosColegasDoDepartamento()
         api.Executar("INSERT INTO UsrLot (User_ul, Depto_ul) VALUES ('TESTES', '27500'), ('U27500', '27500'), ('U27501', '27500'), ('U27502', '27501')")
-        api.Executar("INSERT INTO Alcada (Empresa_alc, Login_alc, Tipo_alc, Valor_alc) VALUES (27500, '', 14, 900000000000), (27500, 'U27500', 14, 800000000000), " &
+        api.Executar("INSERT INTO Alcada (Empresa_alc, Login_alc, Tipo_alc, Valor_alc) VALUES (27500, 'TESTES', 14, 900000000000), (27500, 'U27500', 14, 800000000000), " &
                      "(27500, 'U27501', 14, 950000000000), (27500, 'U27502', 14, 850000000000), (27500, 'U27500', 16, 870000000000)")
 
         Assert.Equal({800000000000.0, 900000000000.0}, JArray.Parse(api.Postar("ProcessoPagamento/ConsultarFaixaValorUsuario", "{}")).Select(Function(v) CDbl(v)))

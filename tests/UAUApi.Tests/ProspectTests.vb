@@ -819,7 +819,7 @@ Public Class ProspectTests
     ''' <summary>
     ''' A prospect's document with a registry of 20 characters and a nation code of 5, which its columns (ProspectDoc.Registro_ppd, 25;
     ''' CodNacao_ppd, 5) and the person's document take, and with an expiry date but no registration date (stored as NULL), passes
-    ''' the request's checks and goes on to the save's, which finds the nation and its UF (refused there for the API's empty login).
+    ''' the request's checks and the save's, which finds the nation and its UF, and is stored for the signed-in user.
     ''' </summary>
     <Fact>
     Public Sub DocumentoDoProspectComRegistroENacaoDaLarguraDasColunasPassaAValidacao()
@@ -837,7 +837,7 @@ Public Class ProspectTests
         Dim texto = resposta.Content.ReadAsStringAsync().Result
 
         Assert.DoesNotContain("Nullable object must have a value.", texto)
-        Assert.Contains("O usuário  não está cadastrado no UAU.", texto)
+        Assert.Equal("RG-74000-12345678901 NA740", CStr(api.Executar("SELECT Registro_ppd + ' ' + CodNacao_ppd FROM ProspectDoc WHERE NumPpt_ppd = 74000")))
     End Sub
 
     ''' <summary>

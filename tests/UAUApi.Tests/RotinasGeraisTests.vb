@@ -90,12 +90,12 @@ Public Class RotinasGeraisTests
         Assert.Equal({"Andar", "Vaga"}, Tabela("BuscaCamposPerson", "{""empresa"":""20080"",""produto"":""20080""}").Select(Function(c) CStr(c("Campo"))))
     End Sub
 
-    ''' <summary>The API login's companies, by name, and its works of a company that hold units of a product.</summary>
+    ''' <summary>The signed-in user's companies, by name, and its works of a company that hold units of a product.</summary>
     <Fact>
     Public Sub EmpresasEObrasComUnidadesDoLoginDaApi()
         api.Executar("INSERT INTO Empresas (Codigo_emp, Desc_emp) VALUES (20090, 'Zeta 20090'), (20091, 'Alfa 20091')")
         api.Executar("INSERT INTO Obras (Empresa_obr, Cod_obr, Descr_obr) VALUES (20090, 'W2090', 'Torre 20090'), (20090, 'W2091', 'Casa 20090')")
-        api.Executar("INSERT INTO ObrUsr (Usr_uo, Emp_uo, Obr_uo) VALUES ('TESTES', 20090, 'W2090'), ('', 20090, 'W2091'), ('', 20091, 'W2092')")
+        api.Executar("INSERT INTO ObrUsr (Usr_uo, Emp_uo, Obr_uo) VALUES ('TESTES', 20090, 'W2090'), ('TESTES', 20090, 'W2091'), ('TESTES', 20091, 'W2092')")
         api.Executar("INSERT INTO UnidadePer (Empresa_unid, Obra_unid, Prod_unid, NumPer_unid) VALUES (20090, 'W2090', 20090, 1), (20090, 'W2090', 20090, 2), (20090, 'W2091', 20091, 1)")
 
         Assert.Equal({"20091 Alfa 20091", "20090 Zeta 20090"}, Tabela("BuscaEmpresa", "{}").Select(Function(e) $"{e("Codigo")} {e("Descricao")}").Where(Function(e) e.StartsWith("2009")))

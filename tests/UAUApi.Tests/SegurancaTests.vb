@@ -71,7 +71,7 @@ Public Class SegurancaTests
     Public Sub PermissaoNaObraVenceADoPrograma()
         api.Permitir("P15000")
         api.Executar("UPDATE UsrProg SET Atrib_up = 2 WHERE User_up = 'TESTES' AND Prog_up = 'P15000'")
-        api.Executar("INSERT INTO ObrUsrPerm (Emp_po, Obra_po, Usr_po, Prg_po, Nivel_po) VALUES (15000, 'W1500', '', 'P15000', 8), (15000, 'W1501', '', 'P15000', 0)")
+        api.Executar("INSERT INTO ObrUsrPerm (Emp_po, Obra_po, Usr_po, Prg_po, Nivel_po) VALUES (15000, 'W1500', 'TESTES', 'P15000', 8), (15000, 'W1501', 'TESTES', 'P15000', 0)")
 
         Dim tem = Function(obra As String, direito As Integer) CBool(api.Postar("Seguranca/ChecarPermissaoObra",
             "{""programa"":""P15000"",""permissao_solicitada"":" & direito & ",""empresa"":15000,""obra"":""" & obra & """}"))
@@ -148,7 +148,7 @@ Public Class SegurancaTests
     <Fact>
     Public Sub ObrasDoLoginDaApiEmPares()
         api.Executar("INSERT INTO Obras (Empresa_obr, Cod_obr, Descr_obr, Status_obr) VALUES (20003, 'W2003', 'Torre', 0), (20003, 'W2004', 'Parada', 1)")
-        api.Executar("INSERT INTO ObrUsr (Usr_uo, Emp_uo, Obr_uo) VALUES ('TESTES', 20003, 'W2003'), ('', 20003, 'W2004')")
+        api.Executar("INSERT INTO ObrUsr (Usr_uo, Emp_uo, Obr_uo) VALUES ('TESTES', 20003, 'W2003'), ('TESTES', 20003, 'W2004')")
 
         Dim obras = JToken.Parse(api.Postar("Seguranca/BuscaObrasUsuario", "{}")).Value(Of String)().Split(","c)
         Assert.Contains("W2003-20003", obras)
