@@ -10,25 +10,14 @@ Module Exemplo
         Using api As New ApiFixture()
             api.Executar("INSERT INTO Obras (Empresa_obr, Cod_obr, Descr_obr) VALUES (1, 'EX01', 'Residencial Exemplo')")
             api.Executar("INSERT INTO Planilha (Empresa_pla, Obra_pla, NumOrca_pla, Serv_pla, Item_pla, Qdade_pla, Descr_pla) VALUES (1, 'EX01', 1, 'S1', '01', 120, 'Alvenaria de vedação')")
-            Dim endereco = api.Cliente.BaseAddress.ToString() & "api/v1/"
 
-            Dim obras As New UAUApi.Client.wsObras.wsObras(endereco, "")
-            SemCabecalhoDeSistema(obras)
+            Dim obras = api.ClienteDaBiblioteca(Function(uri, token) New UAUApi.Client.wsObras.wsObras(uri, token))
             Imprimir("wsObras.ConsultarObraPorChave(1, ""EX01"")", obras.ConsultarObraPorChave(1, "EX01"), "Cod_obr", "Descr_obr")
 
-            Dim orcamento As New UAUApi.Client.wsModeloVenda.wsOrcamento(endereco, "")
-            SemCabecalhoDeSistema(orcamento)
+            Dim orcamento = api.ClienteDaBiblioteca(Function(uri, token) New UAUApi.Client.wsModeloVenda.wsOrcamento(uri, token))
             Imprimir("wsOrcamento.ConsultarServicoOrcamentoPorChave(1, ""EX01"", 1, ""01"", ""S1"")",
                      orcamento.ConsultarServicoOrcamentoPorChave(1, "EX01", 1, "01", "S1"), "Serv_pla", "Descr_pla", "Qdade_pla")
         End Using
-    End Sub
-
-    ''' <summary>
-    ''' The client's constructor adds the calling system's header with the library's placeholder token, whose angle brackets
-    ''' the host's request validation refuses before any route; the tests' start reads no such header, so it goes.
-    ''' </summary>
-    Private Sub SemCabecalhoDeSistema(cliente As RestSharp.RestRequest)
-        cliente.Parameters.RemoveAll(Function(p) p.Name = "X-TALLEDEX-Authorization")
     End Sub
 
     Private Sub Imprimir(chamada As String, dados As DataSet, ParamArray colunas As String())

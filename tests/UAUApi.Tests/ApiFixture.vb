@@ -79,6 +79,17 @@ Public Class ApiFixture
         Return texto
     End Function
 
+    ''' <summary>
+    ''' A client of the library (UAUApi.Client) on the started API. Its constructor's fixed header carries the library's
+    ''' placeholder token, whose angle brackets the host's request validation refuses before any route: the header is left
+    ''' out (the tests' start reads no such header).
+    ''' </summary>
+    Public Function ClienteDaBiblioteca(Of T As RestSharp.RestRequest)(criar As Func(Of String, String, T)) As T
+        Dim novo = criar(Cliente.BaseAddress.ToString() & "api/v1/", "")
+        novo.Parameters.RemoveAll(Function(p) p.Name = "X-TALLEDEX-Authorization")
+        Return novo
+    End Function
+
     ''' <summary>The login of the user the tests' start signs in for every request.</summary>
     Public Const Usuario As String = "TESTES"
 

@@ -12,23 +12,12 @@ Public Class ClienteApiTests
         Me.api = api
     End Sub
 
-    ''' <summary>
-    ''' A client of the started API. Its constructor's fixed header carries the library's placeholder token, whose angle
-    ''' brackets the host's request validation refuses before any route: the header is left out (the site runs without the
-    ''' filter that reads it).
-    ''' </summary>
-    Private Function Cliente(Of T As RestRequest)(criar As Func(Of String, String, T)) As T
-        Dim novo = criar(api.Cliente.BaseAddress.ToString() & "api/v1/", "")
-        novo.Parameters.RemoveAll(Function(p) p.Name = "X-TALLEDEX-Authorization")
-        Return novo
-    End Function
-
     ''' <summary>The fuel type's deletion check reaches its route (written with "ã") and answers why a type in use stays.</summary>
     <Fact>
     Public Sub ValidarExclusaoTipoCombustivelChegaNaRota()
         api.Permitir("PTTIPOCOMBUSTIVEL")
         api.Executar("INSERT INTO CombEquipamento (NumPatEqu_Cequ, CodTComb_Cequ) VALUES (87110, 'V4211')")
-        Dim tipos = Cliente(Function(uri, token) New Global.UAUApi.Client.wsTipoCombustivel.wsTipoCombustivel(uri, token))
+        Dim tipos = api.ClienteDaBiblioteca(Function(uri, token) New Global.UAUApi.Client.wsTipoCombustivel.wsTipoCombustivel(uri, token))
 
         Assert.Contains("Existe um equipamento", tipos.ValidarExclusãoTipoCombustivel("V4211", ApiFixture.Usuario))
     End Sub
@@ -37,7 +26,7 @@ Public Class ClienteApiTests
     <Fact>
     Public Sub ObraPelaChaveVemComoTabela()
         api.Executar("INSERT INTO Obras (Empresa_obr, Cod_obr, Descr_obr) VALUES (30210, 'G4212', 'Obra 87120')")
-        Dim obras = Cliente(Function(uri, token) New Global.UAUApi.Client.wsObras.wsObras(uri, token))
+        Dim obras = api.ClienteDaBiblioteca(Function(uri, token) New Global.UAUApi.Client.wsObras.wsObras(uri, token))
 
         Assert.Equal({"Obra 87120"}, obras.ConsultarObraPorChave(30210, "G4212").Tables(0).Rows.Cast(Of DataRow)().Select(Function(l) CStr(l("Descr_obr"))))
     End Sub
@@ -46,11 +35,11 @@ Public Class ClienteApiTests
     <Fact>
     Public Sub ServicoDoOrcamentoPelaChaveVemComoTabela()
         api.Executar("INSERT INTO Planilha (Empresa_pla, Obra_pla, NumOrca_pla, Serv_pla, Item_pla, Qdade_pla, Descr_pla, CodExternoInteg_pla) VALUES (30211, 'G4213', 1, 'S1', '01', 7, 'Alvenaria 87130', 'X87130')")
-        Dim orcamento = Cliente(Function(uri, token) New Global.UAUApi.Client.wsModeloVenda.wsOrcamento(uri, token))
+        Dim orcamento = api.ClienteDaBiblioteca(Function(uri, token) New Global.UAUApi.Client.wsModeloVenda.wsOrcamento(uri, token))
         Dim descricao = Function(ds As DataSet) CStr(ds.Tables(0).Rows(0)("Descr_pla"))
 
         Assert.Equal("Alvenaria 87130", descricao(orcamento.ConsultarServicoOrcamentoPorChave(30211, "G4213", 1, "01", "S1")))
-        orcamento = Cliente(Function(uri, token) New Global.UAUApi.Client.wsModeloVenda.wsOrcamento(uri, token))
+        orcamento = api.ClienteDaBiblioteca(Function(uri, token) New Global.UAUApi.Client.wsModeloVenda.wsOrcamento(uri, token))
         Assert.Equal("Alvenaria 87130", descricao(orcamento.ConsultarServicoOrcamentoPorChave(30211, "G4213", 1, "01", "S1", "X87130")))
     End Sub
 
@@ -63,7 +52,7 @@ Public Class ClienteApiTests
         api.Executar("INSERT INTO InsumosGeral (Cod_ins, Descr_ins) VALUES ('CL86145', 'Cimento 86145')")
         api.Postar("CaixaObra/GravarLancamentoCaixaObra", "{""CodigoPessoa"":86145,""CodigoEmpresa"":30145,""CodigoObra"":""CL145"",""CodigoInsumo"":""CL86145"",""Usuario"":""ROOT""," &
             """Tipo"":""C"",""Quantidade"":2,""Preco"":50,""DataPagamento"":""" & Date.Today.ToString("yyyy-MM-dd") & """}")
-        Dim dashboard = Cliente(Function(uri, token) New Global.UAUApi.Client.WsDashboardMobile.WsDashboardMobile(uri, token))
+        Dim dashboard = api.ClienteDaBiblioteca(Function(uri, token) New Global.UAUApi.Client.WsDashboardMobile.WsDashboardMobile(uri, token))
 
         Dim cards = Newtonsoft.Json.Linq.JObject.Parse(dashboard.BuscarCardsDashboard(30145, "CL145", 86145))
 
@@ -75,7 +64,7 @@ Public Class ClienteApiTests
     Public Sub ValidarExclusaoCategoriaEquipamentoChegaNaRota()
         api.Permitir("PTCATEGORIAEQUIPAMENTO")
         api.Executar("INSERT INTO Equipamento (NumPat_Equ, TipoControle_Equ, CodCatEqu_Equ) VALUES (86146, 0, 86146)")
-        Dim categorias = Cliente(Function(uri, token) New Global.UAUApi.Client.wsCategoriaEquipamento.wsCategoriaEquipamento(uri, token))
+        Dim categorias = api.ClienteDaBiblioteca(Function(uri, token) New Global.UAUApi.Client.wsCategoriaEquipamento.wsCategoriaEquipamento(uri, token))
 
         Assert.Contains("Existe um equipamento", categorias.ValidarExclusãoDados("86146", ApiFixture.Usuario))
     End Sub
@@ -85,7 +74,7 @@ Public Class ClienteApiTests
     Public Sub ValidarExclusaoCorEquipamentoChegaNaRota()
         api.Permitir("PTCOREQUIPAMENTO")
         api.Executar("INSERT INTO Equipamento (NumPat_Equ, TipoControle_Equ, CodCorEqu_Equ) VALUES (86147, 0, 86147)")
-        Dim cores = Cliente(Function(uri, token) New Global.UAUApi.Client.wsCorEquipamento.wsCorEquipamento(uri, token))
+        Dim cores = api.ClienteDaBiblioteca(Function(uri, token) New Global.UAUApi.Client.wsCorEquipamento.wsCorEquipamento(uri, token))
 
         Assert.Contains("Existe um equipamento", cores.ValidarExclusãoDados("86147", ApiFixture.Usuario))
     End Sub
@@ -96,7 +85,7 @@ Public Class ClienteApiTests
         api.Executar("INSERT INTO Composicoes (Cod_comp, Descr_comp, Unid_comp, Status_comp) VALUES ('C86148', 'Alvenaria 86148', 'M2', 0)")
         api.Executar("INSERT INTO InsumosGeral (Cod_ins, Descr_ins) VALUES ('I86148', 'Tijolo 86148')")
         api.Executar("INSERT INTO UnidInsumoGeral (CodIns_UnIns, CodUn_UnIns, Padrao_UnIns) VALUES ('I86148', 'MIL', 1)")
-        Dim composicoes = Function() Cliente(Function(uri, token) New Global.UAUApi.Client.wsComposicoes.wsComposicoes(uri, token))
+        Dim composicoes = Function() api.ClienteDaBiblioteca(Function(uri, token) New Global.UAUApi.Client.wsComposicoes.wsComposicoes(uri, token))
         Dim valor = Function(coluna As String) Convert.ToString(api.Executar($"SELECT CAST({coluna} AS FLOAT) FROM CompInsGeral WHERE Comp_cins = 'C86148' AND Ins_cins = 'I86148'"), Globalization.CultureInfo.InvariantCulture)
 
         composicoes().InserirInsumoComposicoesGeral("C86148", "I86148", 0, 0.035, 420)
@@ -111,7 +100,7 @@ Public Class ClienteApiTests
         api.Executar("INSERT INTO Composicoes (Cod_comp, Descr_comp, Unid_comp, Status_comp, CivilPes_comp) VALUES ('C86149', 'Escavacao 86149', 'M3', 0, 1)")
         api.Executar("INSERT INTO InsumosGeral (Cod_ins, Descr_ins, Tipo_ins, Encargo_ins) VALUES ('I86149', 'Caminhao 86149', 5, 0)")
         api.Executar("INSERT INTO UnidInsumoGeral (CodIns_UnIns, CodUn_UnIns, Padrao_UnIns) VALUES ('I86149', 'H', 1)")
-        Dim composicoes = Function() Cliente(Function(uri, token) New Global.UAUApi.Client.wsComposicoes.wsComposicoes(uri, token))
+        Dim composicoes = Function() api.ClienteDaBiblioteca(Function(uri, token) New Global.UAUApi.Client.wsComposicoes.wsComposicoes(uri, token))
         Dim valores = Function() String.Join(" ", From coluna In {"CoefProd_cins", "CoefImProd_cins", "DMT_cins"}
                                                    Select Convert.ToString(api.Executar($"SELECT CAST({coluna} AS FLOAT) FROM CompInsGeral WHERE Comp_cins = 'C86149' AND Ins_cins = 'I86149'"), Globalization.CultureInfo.InvariantCulture))
 
@@ -125,7 +114,7 @@ Public Class ClienteApiTests
     <Fact>
     Public Sub ComposicaoPelaChaveVemComoTabela()
         api.Executar("INSERT INTO Composicoes (Cod_comp, Descr_comp, Unid_comp, Status_comp) VALUES ('C86150', 'Laje 86150', 'M2', 0), ('C86151', 'Laje 86151', 'M2', 0)")
-        Dim composicoes = Cliente(Function(uri, token) New Global.UAUApi.Client.wsComposicoes.wsComposicoes(uri, token))
+        Dim composicoes = api.ClienteDaBiblioteca(Function(uri, token) New Global.UAUApi.Client.wsComposicoes.wsComposicoes(uri, token))
 
         Assert.Equal({"Laje 86151"}, composicoes.ConsultarComposicoesPorChave("C86151").Tables(0).Rows.Cast(Of DataRow)().Select(Function(l) CStr(l("Descr_comp"))))
     End Sub
@@ -138,7 +127,7 @@ Public Class ClienteApiTests
         carga.LoadXml("<RetornoBoletoOffline><BoletosReimpressos><BoletoReimpresso><Banco>30180</Banco><SeuNumero>86180</SeuNumero><ValorBoleto>150.25</ValorBoleto>" &
             "<DataVencimento>2024-03-10T00:00:00</DataVencimento><LinhaDigitavel>L86180</LinhaDigitavel><DataAlteracao>2024-03-01T00:00:00</DataAlteracao></BoletoReimpresso>" &
             "</BoletosReimpressos><IdentificacaoBaseDeDados>BASE86180</IdentificacaoBaseDeDados></RetornoBoletoOffline>")
-        Dim boletos = Cliente(Function(uri, token) New Global.UAUApi.Client.wsBoletoOffline.wsBoletoOffline(uri, token))
+        Dim boletos = api.ClienteDaBiblioteca(Function(uri, token) New Global.UAUApi.Client.wsBoletoOffline.wsBoletoOffline(uri, token))
 
         boletos.AtualizaDadosBoletosReimpressos(carga)
 
@@ -150,7 +139,7 @@ Public Class ClienteApiTests
     Public Sub RemessaSPCRecusadaVoltaSemSucessoPeloCliente()
         Dim parcela As New Global.UAUApi.Models.IntegracaoSPC.ParcelasTitularSelecionadas With {
             .Empresa = 30152, .Obra = "S4020", .NumVen = 86200, .TipoPar = "P", .numParc = 1, .NumParcGer = 1, .ValParc = 1000, .CodPes = 86200, .DataVenc = #2024-01-10#}
-        Dim spc = Cliente(Function(uri, token) New Global.UAUApi.Client.wsIntegracaoSPC.wsIntegracaoSPC(uri, token))
+        Dim spc = api.ClienteDaBiblioteca(Function(uri, token) New Global.UAUApi.Client.wsIntegracaoSPC.wsIntegracaoSPC(uri, token))
 
         Dim resultado = spc.EnviarRemessaSPC("I"c, "API", 0, "", 0, "", 0, 0, "", {parcela})
 
@@ -163,7 +152,7 @@ Public Class ClienteApiTests
     Public Sub PendenciaRecusadaVoltaSemSucessoPeloCliente()
         api.Permitir("GEPENDEN")
         api.Executar("INSERT INTO Usuarios (Login_usr, Nome_usr, RepresentaGrupo_usr, RepresentaDepartamento_usr) VALUES ('P86210', 'Destino 86210', 0, 0)")
-        Dim atendimento = Cliente(Function(uri, token) New Global.UAUApi.Client.wsAtendimento.WsAtendimento(uri, token))
+        Dim atendimento = api.ClienteDaBiblioteca(Function(uri, token) New Global.UAUApi.Client.wsAtendimento.WsAtendimento(uri, token))
 
         Dim resultado = atendimento.GerarPendencia("P86210", #2026-05-20#, #2026-05-18#, #2026-05-18 8:30:00 AM#, "", False, False, False, "")
 
@@ -176,7 +165,7 @@ Public Class ClienteApiTests
     <Fact>
     Public Sub ArquivoEmBase64PeloCliente()
         IO.File.WriteAllText(api.PastaDeAnexos() & "\r86220.txt", "planta 86220")
-        Dim anexos = Cliente(Function(uri, token) New Global.UAUApi.Client.wsAnexo.Anexo(uri, token))
+        Dim anexos = api.ClienteDaBiblioteca(Function(uri, token) New Global.UAUApi.Client.wsAnexo.Anexo(uri, token))
 
         Assert.Equal("planta 86220", Text.Encoding.UTF8.GetString(Convert.FromBase64String(anexos.RetornaArquivoEmBytesBase64("r86220.txt"))))
     End Sub
@@ -184,7 +173,7 @@ Public Class ClienteApiTests
     ''' <summary>A composition put in through the client reaches its route, which reads what was sent and refuses a cost type other than D or I, instead of the site's not-found page.</summary>
     <Fact>
     Public Sub InserirComposicaoChegaNaRota()
-        Dim composicoes = Cliente(Function(uri, token) New Global.UAUApi.Client.wsComposicoes.wsComposicoes(uri, token))
+        Dim composicoes = api.ClienteDaBiblioteca(Function(uri, token) New Global.UAUApi.Client.wsComposicoes.wsComposicoes(uri, token))
 
         Dim erro = Assert.Throws(Of Global.UAUApi.Client.WebApiException)(Sub() composicoes.InserirComposicoes("C86161", "Piso 86161", "M2", 1, "U", 0, "", "", "ROOT"))
 
@@ -196,7 +185,7 @@ Public Class ClienteApiTests
     Public Sub ExclusaoDeItemDaManutencaoRecusadaVoltaSemSucessoPeloCliente()
         api.Executar("INSERT INTO ItensManut (NumMnt_ItensMnt, NumPat_ItensMnt, Num_ItensMnt, CodIns_ItensMnt) VALUES (1, 87101, 1, 'I87101')")
         api.Executar("INSERT INTO ServItemManut (CodPes_ServMnt, NumItem_ServMnt, NumMnt_ServMnt, NumPat_ServMnt) VALUES (87101, 1, 1, 87101)")
-        Dim manutencao = Cliente(Function(uri, token) New Global.UAUApi.Client.wsManutencaoPatrimonio.wsManutencaoPatrimonio(uri, token))
+        Dim manutencao = api.ClienteDaBiblioteca(Function(uri, token) New Global.UAUApi.Client.wsManutencaoPatrimonio.wsManutencaoPatrimonio(uri, token))
 
         Dim resultado = manutencao.ValidarExclusaoItemManutencao(New Global.UAUApi.Models.ManutencaoPatrimonio.ItensManut With {.num_itensmnt = 1, .nummnt_itensmnt = 1, .numpat_itensmnt = 87101, .codins_itensmnt = "I87101"})
 
@@ -218,7 +207,7 @@ Public Class ClienteApiTests
             "INSERT INTO ItensManut (NumMnt_ItensMnt, NumPat_ItensMnt, Num_ItensMnt, CodIns_ItensMnt, Qtde_ItensMnt, CodRevGer_ItensMnt, NumRevProg_ItensMnt, NumPatRevProg_ItensMnt) VALUES (1, 87102, 1, 'I87102', 1, 87102, 1, 87102)"}
             api.Executar(comando)
         Next
-        Dim manutencao = Cliente(Function(uri, token) New Global.UAUApi.Client.wsManutencaoPatrimonio.wsManutencaoPatrimonio(uri, token))
+        Dim manutencao = api.ClienteDaBiblioteca(Function(uri, token) New Global.UAUApi.Client.wsManutencaoPatrimonio.wsManutencaoPatrimonio(uri, token))
 
         Dim resultado = manutencao.GravarManutencaoPatrimonio(New Global.UAUApi.Models.ManutencaoPatrimonio.Manutencao With {.Num_Mnt = 1, .NumPat_Mnt = 87102, .Empresa_Mnt = 30202, .Obra_Mnt = "M4210",
             .UsrCad_Mnt = "ANA", .DataCad_Mnt = #2024-05-02#, .DataAprov_mnt = #2024-05-04#, .DataReceb_Mnt = #2024-05-04#, .Status_Mnt = 2, .Obs_Mnt = "Revisao 87102"})
@@ -234,7 +223,7 @@ Public Class ClienteApiTests
         api.Executar("INSERT INTO Prospect (Num_ppt, Nome_ppt, Tipo_ppt, DataCad_ppt, UsrCad_ppt, Email_ppt) VALUES (87103, 'Construtora 87103', 1, '2024-05-02', 'ANA', NULL)")
         api.Executar("INSERT INTO CampoObrigatorio (Processo_CampoObrig, Tabela_CampoObrig, Campo_CampoObrig, DescricaoCampo_CampoObrig) VALUES (2, 'Prospect', 'Email_ppt', 'E-mail')")
         Try
-            Dim prospects = Cliente(Function(uri, token) New Global.UAUApi.Client.wsProspect.Prospect(uri, token))
+            Dim prospects = api.ClienteDaBiblioteca(Function(uri, token) New Global.UAUApi.Client.wsProspect.Prospect(uri, token))
 
             Dim resultado = prospects.GerenciarValidacoesCustomizadas(87103)
 
@@ -253,7 +242,7 @@ Public Class ClienteApiTests
         api.Executar("INSERT INTO SubGrupoPatrimonio (Codigo_SubGrPat, Descricao_SubGrPat) VALUES (87104, 'Motores 87104')")
         api.Executar("INSERT INTO RevisaoGeral (Codigo_RevGer, Descricao_RevGer) VALUES (87104, 'Revisao 87104')")
         api.Executar("INSERT INTO ItensRevisaoGeral (Codigo_ItemRevGer, CodRevGer_ItemRevGer, CodIns_ItemRevGer, Quantidade_ItemRevGer, CodUn_ItemRevGer, CodSubGrPat_ItemRevGer) VALUES (1, 87104, 'O87104', 1, 'P4210', 87104)")
-        Dim revisoes = Cliente(Function(uri, token) New Global.UAUApi.Client.wsRevisaoGeral.wsRevisaoGeral(uri, token))
+        Dim revisoes = api.ClienteDaBiblioteca(Function(uri, token) New Global.UAUApi.Client.wsRevisaoGeral.wsRevisaoGeral(uri, token))
 
         Dim resultado = revisoes.ExcluirRevisao(87104)
 
@@ -268,7 +257,7 @@ Public Class ClienteApiTests
         api.Executar("INSERT INTO RevisaoGeral (Codigo_RevGer, Descricao_RevGer) VALUES (87105, 'Revisao 87105')")
         api.Executar("INSERT INTO RevisaoPatrimonio (NumPat_RevPat, CodRevGer_RevPat) VALUES (87105, 87105)")
         api.Executar("INSERT INTO RevisaoProgramada (NumPat_RevProg, CodRevPat_RevProg, Num_RevProg, Programacao_RevProg, Status_RevProg) VALUES (87105, 87105, 1, 0, 0)")
-        Dim revisoes = Cliente(Function(uri, token) New Global.UAUApi.Client.wsRevisaoPatrimonio.wsRevisaoPatrimonio(uri, token))
+        Dim revisoes = api.ClienteDaBiblioteca(Function(uri, token) New Global.UAUApi.Client.wsRevisaoPatrimonio.wsRevisaoPatrimonio(uri, token))
 
         Dim resultado = revisoes.ExcluirDadosRevisaoPatrimonio(87105, 87105)
 
@@ -291,7 +280,7 @@ Public Class ClienteApiTests
             "INSERT INTO RevisaoProgramada (NumPat_RevProg, CodRevPat_RevProg, Num_RevProg, Programacao_RevProg, Status_RevProg) VALUES (87106, 87106, 1, 0, 3)"}
             api.Executar(comando)
         Next
-        Dim revisoes = Function() Cliente(Function(uri, token) New Global.UAUApi.Client.wsRevisaoProgramada.wsRevisaoProgramada(uri, token))
+        Dim revisoes = Function() api.ClienteDaBiblioteca(Function(uri, token) New Global.UAUApi.Client.wsRevisaoProgramada.wsRevisaoProgramada(uri, token))
         Dim revisao = Function(numero As Integer, status As Byte) New Global.UAUApi.Models.RevisaoProgramada.RevisaoProgramada With {
             .numpat_revprog = 87106, .codrevpat_revprog = 87106, .num_revprog = numero, .status_revprog = status, .dataprevista_revprog = #2024-06-01#, .datainicio_revprog = #2024-06-01#, .dataalt_revprog = #2024-03-01#, .usralt_revprog = "ANA"}
         Dim resumo = Function(r As Global.UAUApi.Models.ResultadoExecucao) $"{r.Sucesso} {r.Mensagem}"
