@@ -102,9 +102,10 @@ namespace SqlServerStandIn
                     tokens.Add(new SqlToken(TokenKind.Symbol, two)); i += 2; continue;
                 }
                 // SQL Server reads '< =', '> =' and '! =' (spaces between) as one operator.
-                if (c == '=' && tokens.Count > 0 && (tokens[tokens.Count - 1].IsSymbol("<") || tokens[tokens.Count - 1].IsSymbol(">") || tokens[tokens.Count - 1].IsSymbol("!")))
+                SqlToken last = tokens.Count > 0 ? tokens[tokens.Count - 1] : null;
+                if (c == '=' && last != null && (last.IsSymbol("<") || last.IsSymbol(">") || last.IsSymbol("!")))
                 {
-                    tokens[tokens.Count - 1] = new SqlToken(TokenKind.Symbol, tokens[tokens.Count - 1].Text + "="); i++; continue;
+                    tokens[tokens.Count - 1] = new SqlToken(TokenKind.Symbol, last.Text + "="); i++; continue;
                 }
                 tokens.Add(new SqlToken(TokenKind.Symbol, c.ToString()));
                 i++;
