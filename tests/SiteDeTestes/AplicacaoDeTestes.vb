@@ -1,4 +1,3 @@
-Imports System.Security.Claims
 Imports System.Threading
 Imports System.Web
 Imports System.Web.Http
@@ -13,8 +12,8 @@ Imports UAUApi
 ''' WebApiApplication and WebApiConfig.Register; then its two checks, AutenticadorHandler and GlobalFilter, are taken
 ''' out, and each request gets what they give once a token has passed: the principal of the signed-in user whose
 ''' login the tests name in appSettings UsuarioDosTestes (built by Token.GetPayload, as the handler builds it), the
-''' session user and the shared
-''' connection; after the action, GlobalFilter's own OnActionExecuted logs the call and fills the cache.
+''' session user and the shared connection; after the action, GlobalFilter's own OnActionExecuted logs the call and
+''' fills the cache.
 ''' </summary>
 Public Class AplicacaoDeTestes
     Inherits WebApiApplication
