@@ -15,4 +15,6 @@ Public Enum EnumPermissaoUAU
     InclusaoOuInativacao = 512
     AderirRatearRenegociar = 1024
     Conceder = 2048
+    Listar = Consulta
+    Confirmar = 4096
 End Enum

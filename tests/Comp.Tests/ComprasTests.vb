@@ -51,8 +51,8 @@ Public Class ComprasTests
     End Sub
 
     ''' <summary>
-    ''' GerRequisicaoEstoque.GravarRequisicaoEstoque (no built route of the API reaches it: its controller and the mobile
-    ''' integration that call it are not compiled): with the setting WObrigPessMat on for the company and work, a stock
+    ''' GerRequisicaoEstoque.GravarRequisicaoEstoque (no built route of the API reaches it: the controller over the mobile
+    ''' integration that calls it is not compiled): with the setting WObrigPessMat on for the company and work, a stock
     ''' requisition saved with no person responsible is refused with the message asking for one, and nothing is written.
     ''' </summary>
     <Fact>

@@ -81,7 +81,7 @@ Public Class RequisicaoEstoqueController
             End If
 
             Dim dadosEmpresaObra = String.Join(", ", request.EmpresasObras.Select(Function(x As EmpresaObra) $"{x.Empresa}|{x.Obra}").ToArray())
-            registros = _EstoqueManager.ListarRequisicoesEstoquesPendentes(dadosEmpresaObra, request.Responsavel, request.PeriodoInicial, request.PeriodoFinal, request.Insumo, request.TextoPesquisa, DTOs.eStatusRequisicao.Aberta)
+            registros = _EstoqueManager.ListarRequisicoesEstoquesPendentes(dadosEmpresaObra, request.Responsavel, request.PeriodoInicial, request.PeriodoFinal, request.Insumo, request.TextoPesquisa, StatusRequisicaoEstoque.Enviada)
             gerLog.InserirLogUsoMobile(request.Usuario, "ListarRequisicoesEstAprovacaoPendentes", "Lista requisições de Estoque pendentes de aprovação")
 
             Return Ok(registros)

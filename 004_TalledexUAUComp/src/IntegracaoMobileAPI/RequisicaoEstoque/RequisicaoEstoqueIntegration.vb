@@ -507,7 +507,7 @@ Namespace IntegracaoMobileAPI.RequisicaoEstoque
 
                 ' The user needs the approval authorisation on stock-request documents for this
                 ' company and site.
-                validadePermissao = controladorPermissao.UsuarioPossuiPermissao(infoAprov.QuemAprovouReqEst_apRest, infoAprov.EmpresaReqEst_apRest, infoAprov.ObraReqEst_apRest, tipoDocumento:=TiposDocUsuarioPermissaoDocumento.Alwiz_RequisicaoEstoque, EnumPermissaoUAU.Autorizacao_Aprovacao)
+                validadePermissao = controladorPermissao.UsuarioPossuiPermissao(infoAprov.QuemAprovouReqEst_apRest, infoAprov.EmpresaReqEst_apRest, infoAprov.ObraReqEst_apRest, ProgramasPermUAU.ALWIZREQ, EnumPermissaoUAU.Autorizacao_Aprovacao)
 
                 If Not validadePermissao.TemPermissao Then
                     resultadoPermissao.Sucesso = False
