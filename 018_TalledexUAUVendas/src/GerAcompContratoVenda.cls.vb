@@ -263,7 +263,7 @@ Public Class GerAcompContratoVenda
     ''' </summary>
     Private Function RetornaImpostosDoProduto(ByRef dtoProduto As DTOProdutoContratoVenda, detalharImpostos As Boolean) As Double
         Dim infoImposto As Fiscal.AliquotaImpostoCodigoServicoFiscal
-        infoImposto = New GerCodigoServicos().BuscaConfiguracaoImpostosCodigoServicoFiscal(dtoProduto.Empresa, dtoProduto.Cliente, dtoProduto.IdServicoFiscal, dtoProduto.Municipio, dtoProduto.Municipio, TipoNotaFiscais.NF2AVista, TipoPessoa.Juridica, "", "")
+        infoImposto = New GerCodigoServicos().BuscaConfiguracaoImpostosCodigoServicoFiscal(dtoProduto.Empresa, dtoProduto.Cliente, dtoProduto.IdServicoFiscal, dtoProduto.Municipio, dtoProduto.Municipio, TipoNotaFiscais.Saida, TipoPessoa.Juridica, "", "")
 
         Try
 
@@ -413,7 +413,7 @@ Public Class GerAcompContratoVenda
             ' The note value is the sum of the item totals, rounded to 2 places. Passing Nothing
             ' for the sale gives 0.
             RetornaDTONotaFiscal(notaFiscal, itens(0).Empresa, itens(0).ObraVenda, Nothing, usuario, Math.Round(itens.Sum(Function(i) i.ValorTotal), 2), itens(0).Cliente, idServicoFiscal, Date.Today, String.Empty)
-            nf = oGerNotaFiscal.GravarDados(notaFiscal, True, usuario, TiposModelosNotasFiscais.NF2AVista)
+            nf = oGerNotaFiscal.GravarDados(notaFiscal, True, usuario, TiposModelosNotasFiscais.Municipal)
             If Not nf.Sucesso Then
                 logRetorno = String.Format("Nota fiscal da venda nº {0}, empresa {1}, obra '{2}', não foi gerada devido as inconsistências abaixo: {3} {4}", venda, itens(0).Empresa, itens(0).ObraVenda, vbNewLine, nf.Mensagem)
                 Return False

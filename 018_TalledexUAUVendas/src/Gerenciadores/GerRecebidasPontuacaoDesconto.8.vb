@@ -141,15 +141,15 @@ Partial Public Class GerRecebidasPontuacaoDesconto
                 Next
 
                 ' Esta procedure trata se já esta gravado e se será atualizado
-                comentariosAGravar.InserirComentario(GerAnexo.TipoComentario.Documento, item.NumDoc_Com, strBuilder.ToString(),
+                comentariosAGravar.InserirComentario(GerAnexo.TipoComentario.Venda, item.NumDoc_Com, strBuilder.ToString(),
                                           Now, usuarioLogado, item.Empresa_Com, Nothing, GerAnexo.TipoSelecaoComentario.Todos, Nothing)
 
                 ' When podeExecutar is false, the text returned by AtualizarVinculos is collected
                 ' instead, ending each entry with ";", and the caller receives it as the log.
                 If podeExecutar Then
-                    comentariosAGravar.AtualizarVinculos(GerAnexo.TipoAnexo.Documentos, item.NumDoc_Com, item.Empresa_Com, True)
+                    comentariosAGravar.AtualizarVinculos(GerAnexo.TipoAnexo.Comentario, item.NumDoc_Com, item.Empresa_Com, True)
                 Else
-                    strBuilderLog.AppendLine(comentariosAGravar.AtualizarVinculos(GerAnexo.TipoAnexo.Documentos, item.NumDoc_Com, item.Empresa_Com, False) & ";")
+                    strBuilderLog.AppendLine(comentariosAGravar.AtualizarVinculos(GerAnexo.TipoAnexo.Comentario, item.NumDoc_Com, item.Empresa_Com, False) & ";")
                 End If
             Next
 

@@ -129,6 +129,14 @@ Namespace DTOs.Desconto
             End Set
         End Property
 
+        ''' <summary>
+        ''' The period, renegotiation and version of the instalment: the last-instalment discount's
+        ''' comment lists, under a discounted instalment, the later ones that share all three.
+        ''' </summary>
+        Public Property Periodo As Integer
+        Public Property Repactuacao As Integer
+        Public Property VersaoDaParcela As Integer
+
         Public Property CodigoCampanhaDescontoList() As List(Of Integer)
             Get
                 Return _codigoCampanhaDescontoList
