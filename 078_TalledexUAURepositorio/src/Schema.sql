@@ -21625,3 +21625,11 @@ CREATE TABLE [EstruturaPlanTotalExe] (
     [Obra_epte] VARCHAR(5),
     [CodItem_epte] VARCHAR(30)
 );
+-- The rent retentions of a sale's instalments, that an owner's retention entries (CustasProprietarioRetencao)
+-- point at: the columns the rent transfers' assessment joins on, typed as the entries' own.
+CREATE TABLE [CustasRetencaoParcela] (
+    [Empresa_crp] SMALLINT,
+    [Obra_crp] VARCHAR(5),
+    [NumVend_crp] INT,
+    [NumParc_crp] INT
+);

@@ -1,0 +1,63 @@
+' 018 jobs that no route reaches yet, on the stand-in: the withheld-tax assessment of rent transfers
+' (GerRepasseAluguel) and the comments of the last-instalment discount (GerRecebidasPontuacaoDesconto).
+<Collection("Banco")>
+Public Class RepasseEDescontosTests
+    Private ReadOnly _banco As BancoFixture
+
+    Public Sub New(ByVal banco As BancoFixture)
+        _banco = banco
+    End Sub
+
+    ''' <summary>
+    ''' The owner's admin fee (entry type 0) of a receipt is netted with the fee's cancellation (type 1), which
+    ''' lowers it: a fee of 100 cancelled by 150 leaves nothing to assess.
+    ''' </summary>
+    <Fact>
+    Public Sub ApuracaoRecusaTaxaDeAdministracaoQueOCancelamentoAnula()
+        _banco.Executar("INSERT INTO Empresas (Codigo_emp, Desc_emp, NumCid_emp) VALUES (21, 'Locadora', 3550)")
+        _banco.Executar("INSERT INTO Pessoas (Cod_pes, Nome_pes, Tipo_pes) VALUES (2101, 'Dono', 0)")
+        _banco.Executar("INSERT INTO VendasRecebidas (Empresa_vrec, Obra_VRec, Num_VRec, TipoVenda_VRec, NumCsf_vrec) VALUES (21, 'RA1', 7, 1, 5)")
+        _banco.Executar("INSERT INTO Recebidas (Empresa_rec, Obra_Rec, NumVend_Rec, NumParc_Rec, Tipo_Rec, NumParcGer_Rec, ParcType_Rec, Data_Rec) VALUES (21, 'RA1', 7, 1, 'A', 1, 'P', '2026-03-10')")
+        _banco.Executar("INSERT INTO CustaProprietarioRecebPtoDiv (EmpresaCpd_cprd, ProdCpd_cprd, NumPerCpd_cprd, CodPesCpd_cprd, NumCpd_cprd, EmpresaRpd_cprd, ObraRpd_cprd, NumVendRpd_cprd, TipoRpd_cprd, NumParcRpd_cprd, NumRecebRpd_cprd, TipoRpgRpd_cprd, NumContRpd_cprd, ParcTypeRpd_cprd, NumParcGerRpd_cprd) VALUES (21, 1, 1, 2101, 1, 21, 'RA1', 7, 'A', 1, 1, 'R', 1, 'P', 1)")
+        For Each lancamento In {(1, 0, 100), (2, 1, 150)}
+            _banco.Executar($"INSERT INTO CustasProprietarioDivisao (Empresa_cpd, Prod_cpd, NumPer_cpd, CodPes_cpd, Num_cpd, ValCustas_cpd, ValTxAdm_cpd, Status_cpd, DataRepasse_cpd, TipoLanc_cpd) VALUES (21, 1, 1, 2101, {lancamento.Item1}, 0, {lancamento.Item3}, 1, '2026-03-10', {lancamento.Item2})")
+        Next
+
+        Using repasse As New Talledex.UAU.Vendas.Gerenciadores.GerRepasseAluguel
+            Dim resultado = repasse.ApurarImpostoRetido("21|RA1,")
+            Assert.False(resultado.Sucesso)
+            Assert.Contains("O valor do repasse referente a taxa de administração deve ser positivo.", resultado.Mensagem)
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' A last-instalment discount leaves one comment on the sale's key, of the sale's comment type, naming the
+    ''' campaign and listing the later instalments of the same type that are not discounted themselves.
+    ''' </summary>
+    <Fact>
+    Public Sub ComentarioDoDescontoDaUltimaParcelaListaAsParcelasSeguintesDoMesmoTipo()
+        _banco.Executar("INSERT INTO CampanhaDesconto (Num_cd, Descr_cd, TipoDesconto_cd, QtdeParcelasSemAtraso_cd, PorcentagemDesconto_cd) VALUES (2209, 'Em dia', 0, 3, 0)")
+        Dim parcela = Function(numero As Integer, tipo As String, origem As Talledex.UAU.Vendas.DTOs.Desconto.DTODescontoParcela.OrigemDaParcela)
+                          Dim p As New Talledex.UAU.Vendas.DTOs.Desconto.DTODescontoParcela With {
+                              .Empresa = 22, .Obra = "DU1", .NumVenda = 7, .NumParc = numero, .NumParcGer = numero, .TipoParc = tipo, .OrigemDesconto = origem}
+                          p.CodigoCampanhaDescontoList.Add(2209)
+                          Return p
+                      End Function
+        Dim recebendo = Talledex.UAU.Vendas.DTOs.Desconto.DTODescontoParcela.OrigemDaParcela.EstaRecebendo
+        Dim parcelas As New List(Of Talledex.UAU.Vendas.DTOs.Desconto.DTODescontoParcela) From {
+            parcela(10, "P", Talledex.UAU.Vendas.DTOs.Desconto.DTODescontoParcela.OrigemDaParcela.VaiReceberComDesconto),
+            parcela(2, "P", recebendo), parcela(11, "P", recebendo), parcela(12, "Q", recebendo)}
+
+        Using desconto As New Talledex.UAU.Vendas.Gerenciadores.GerRecebidasPontuacaoDesconto
+            Assert.Equal("", desconto.GravarComentariosDeParcelasComDescontoDaUltimaParcela(desconto.MontaListaDeComentariosDeParcelasComDescontoDaUltimaParcela(parcelas), "TESTES", True))
+        End Using
+
+        Assert.Equal(CLng(Talledex.UAU.Comp.GerAnexo.TipoComentario.Venda), CLng(_banco.Consultar("SELECT Tipo_Com FROM Comentario WHERE NumDoc_Com = 'VENDAS 7-DU1' AND Empresa_Com = 22")))
+        Dim texto = CStr(_banco.Consultar("SELECT Comentario_Com FROM Comentario WHERE NumDoc_Com = 'VENDAS 7-DU1' AND Empresa_Com = 22"))
+        Assert.Contains("campanha de desconto de número 2209, que possui a configuração de conceder desconto a cada 3 parcelas", texto)
+        Assert.Contains("A parcela de número 10, do tipo P,", texto)
+        Assert.Contains("Número parcela: 11,", texto)
+        Assert.DoesNotContain("Número parcela: 2,", texto)
+        Assert.DoesNotContain("Número parcela: 12,", texto)
+    End Sub
+End Class
