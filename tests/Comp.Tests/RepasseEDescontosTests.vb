@@ -1,5 +1,6 @@
 ' 018 jobs that no route reaches yet, on the stand-in: the withheld-tax assessment of rent transfers
-' (GerRepasseAluguel) and the comments of the last-instalment discount (GerRecebidasPontuacaoDesconto).
+' (GerRepasseAluguel), the comments of the last-instalment discount (GerRecebidasPontuacaoDesconto) and the
+' service invoice of a sale contract (GerAcompContratoVenda).
 <Collection("Banco")>
 Public Class RepasseEDescontosTests
     Private ReadOnly _banco As BancoFixture
@@ -59,5 +60,26 @@ Public Class RepasseEDescontosTests
         Assert.Contains("Número parcela: 11,", texto)
         Assert.DoesNotContain("Número parcela: 2,", texto)
         Assert.DoesNotContain("Número parcela: 12,", texto)
+    End Sub
+
+    ''' <summary>
+    ''' The service invoice of a sale contract's measured items (018 GerAcompContratoVenda.GerarNotaFiscal) is refused
+    ''' before anything is written while a tax of an item lacks its sales revenue CAP, or its history where the company
+    ''' requires histories; the message lists every such tax.
+    ''' </summary>
+    <Fact>
+    Public Sub NotaDoContratoDeVendaRecusaImpostoSemCapOuHistoricoDeReceita()
+        _banco.Executar("INSERT INTO ConfigEmpresas (CodEmp_cfg, Tipo_cfg, CodTipo_cfg, Configuracao_cfg, Valor_cfg) VALUES (23, 0, 0, 'WHistoricoContabil', 'SIM')")
+        Using contrato As New Talledex.UAU.Vendas.GerAcompContratoVenda
+            contrato.AdicionarProduto(23, "CV1", "CV1", 501, "UN", 1, 1, 0, 0, 0, 2, 50, 100, 9, "7.02", 3550, "Cidade", 2301)
+            contrato.RetornaItensMedicao(9, 3550, False).Single().ListaImpostosDetalhados = New List(Of Talledex.UAU.Vendas.DTOs.DTOInformacoesImpostoContratoVenda) From {
+                New Talledex.UAU.Vendas.DTOs.DTOInformacoesImpostoContratoVenda("ISS", 100, 100, 5, 5, True, 1, "", "H1"),
+                New Talledex.UAU.Vendas.DTOs.DTOInformacoesImpostoContratoVenda("PIS", 100, 100, 0.65, 0.65, True, 2, "4.1.01", "")}
+            Dim log As String = ""
+            Assert.False(contrato.GerarNotaFiscal(9, 3550, False, 31, "TESTES", log))
+            Assert.Contains("O CAP de receita de venda do imposto ISS, cód. de serv. fiscal 7.02, item 501 não está preenchido.", log)
+            Assert.Contains("O histórico contábil de receita de venda do imposto PIS, cód. de serv. fiscal 7.02, item 501 não está preenchido.", log)
+        End Using
+        Assert.Equal(0L, CLng(_banco.Consultar("SELECT COUNT(*) FROM NotasFiscais WHERE Empresa_nf = 23")))
     End Sub
 End Class
