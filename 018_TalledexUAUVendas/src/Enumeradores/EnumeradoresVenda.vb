@@ -1432,12 +1432,15 @@ Public Class EnumeradoresVenda
     End Enum
 
     ''' <summary>
-    ''' Explicit values 0 to 2, so these members can be reordered without changing their numbers.
+    ''' Explicit values 0 to 5, so these members can be reordered without changing their numbers.
     ''' </summary>
     Public Enum TipoValorJurosPredatado
         DescontarValorJurCalc = 0
         InserirAcrescimo = 1
         GerarNovaParcela = 2
+        Principal = 3
+        Total = 4
+        PrincipalCorreçao = 5
     End Enum
 
     ''' <summary>

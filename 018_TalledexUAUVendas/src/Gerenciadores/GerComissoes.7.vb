@@ -255,7 +255,7 @@ Namespace Gerenciadores
                 If modeloVendas = 0 Then Return 0
 
                 Dim modelo As ModeloVenda = compGerModeloVenda.ConsultarModeloVendaPorChave(modeloVendas)
-                Dim grupoParcelas As List(Of DTOAssistenteVendaGrupoParcela) = Me.PreencherGrupoParcelasModelo(modeloVendas, Comp.Enumeradores.TipoParcelamentoModeloVenda.Recebimento, valorVenda, dataVenda)
+                Dim grupoParcelas As List(Of DTOAssistenteVendaGrupoParcela) = Me.PreencherGrupoParcelasModelo(modeloVendas, Comp.Enumeradores.TipoParcelamentoModeloVenda.Contrato, valorVenda, dataVenda)
                 Dim parcelas = GerarParcelamentoModeloVendas(grupoParcelas, modelo, valorVenda)
 
                 Dim numFormaCalculo As Integer
@@ -305,7 +305,7 @@ Namespace Gerenciadores
                 If modeloVendas = 0 Then Return 0
 
                 Dim modelo = compGerModeloVenda.ConsultarModeloVendaPorChave(modeloVendas)
-                Dim grupoParcelas = Me.PreencherGrupoParcelasModelo(modeloVendas, Comp.Enumeradores.TipoParcelamentoModeloVenda.Recebimento, valorVenda, dataVenda)
+                Dim grupoParcelas = Me.PreencherGrupoParcelasModelo(modeloVendas, Comp.Enumeradores.TipoParcelamentoModeloVenda.Contrato, valorVenda, dataVenda)
                 Dim parcelas = GerarParcelamentoModeloVendas(grupoParcelas, modelo, valorVenda)
 
                 Dim numFormaCalculo As Integer

@@ -32,7 +32,7 @@ Partial Public Class GerComissoes
         Try
             modeloVenda = gerModeloVenda.ConsultarModeloVendaPorChave(codigoModeloVenda)
 
-            gruposParcelas = PreencherGrupoParcelasModelo(codigoModeloVenda, Comp.Enumeradores.TipoParcelamentoModeloVenda.A_Vista, valorVenda, Date.Today)
+            gruposParcelas = PreencherGrupoParcelasModelo(codigoModeloVenda, Comp.Enumeradores.TipoParcelamentoModeloVenda.Contrato, valorVenda, Date.Today)
 
             parcelamento = GerarParcelamentoModeloVendas(gruposParcelas, modeloVenda, valorVenda)
 

@@ -37,7 +37,7 @@ Namespace Gerenciadores
                     ' The first link records the existing entry that pays the receipt, so no new
                     ' number is passed. The second link, after the insert, records the new entry
                     ' under numeroNota.
-                    InserirVinculoControleFinanceiroRecebePgto(numRecebimento, DTOAssistenteRecebimento, Comp.Enumeradores.EntradaSaidaControleFinanceiro.AomovimentarControleFinanceiroQuePagaORecebimento, 0)
+                    InserirVinculoControleFinanceiroRecebePgto(numRecebimento, DTOAssistenteRecebimento, Comp.Enumeradores.EntradaSaidaControleFinanceiro.Entrada, 0)
 
                     entSaiEmpAplic.LoadByPrimaryKey(DTOAssistenteRecebimento.Banco, DTOAssistenteRecebimento.Conta, DTOAssistenteRecebimento.Empresa, 0, DTOAssistenteRecebimento.NumControleFinanceiroVinculadoRecebimento)
 
@@ -103,7 +103,7 @@ Namespace Gerenciadores
 
                         gerVenda.InserirControleFinanceiro(entSaiEmpAplicFinanceiro, False)
 
-                        InserirVinculoControleFinanceiroRecebePgto(numRecebimento, DTOAssistenteRecebimento, Comp.Enumeradores.EntradaSaidaControleFinanceiro.AomovimentarControleFinanceiroQueSofreOutroMovimento, numeroNota)
+                        InserirVinculoControleFinanceiroRecebePgto(numRecebimento, DTOAssistenteRecebimento, Comp.Enumeradores.EntradaSaidaControleFinanceiro.Saida, numeroNota)
 
                     End Using
 

@@ -222,7 +222,7 @@ Partial Public Class GerRecebimento
                                 ' surcharge of 50 give a base of 1050.
                                 resultadoAlçada = objAlcada.ValidaAlcadaUsuario(
                                     DTOAssistenteRecebimento.Empresa, linhaParcela.Obra, String.Empty, String.Empty, linhaParcela.ValorDescontoLanc,
-                                    DTOAssistenteRecebimento.UsuarioLogado, GerAlcada.EnumTipoAlcada.Regra, linhaParcela.ValorLiquidoReceber + linhaParcela.ValorAcrescimoLanc)
+                                    DTOAssistenteRecebimento.UsuarioLogado, GerAlcada.EnumTipoAlcada.DescontoEmRecebimentoDeParcelas, linhaParcela.ValorLiquidoReceber + linhaParcela.ValorAcrescimoLanc)
                             End Using
                             If Not resultadoAlçada.Sucesso Then
                                 resultadoValidacao.AddMensagem("[" & DTOAssistenteRecebimento.Empresa & "]-[" & linhaParcela.Obra & "]-[" & linhaParcela.NumVenda & "]-[" & linhaParcela.NumParc & "]-[" & linhaParcela.NumParcGer & "]-[" & linhaParcela.TipoParc & "] O usuário não tem alçada para aplicar o desconto no recebimento da parcela!")
@@ -300,7 +300,7 @@ Partial Public Class GerRecebimento
                                 ' amount only. The surcharge is not added as it is for contracts.
                                 resultadoAlçada = objAlcada.ValidaAlcadaUsuario(
                                      DTOAssistenteRecebimento.Empresa, linhaParcela.Obra, String.Empty, String.Empty, linhaParcela.ValorDescontoLanc,
-                                     DTOAssistenteRecebimento.UsuarioLogado, GerAlcada.EnumTipoAlcada.Regra, linhaParcela.ValorLiquidoReceber)
+                                     DTOAssistenteRecebimento.UsuarioLogado, GerAlcada.EnumTipoAlcada.DescontoEmRecebimentoDeParcelas, linhaParcela.ValorLiquidoReceber)
                             End Using
 
                             If Not resultadoAlçada.Sucesso Then

@@ -141,7 +141,7 @@ Namespace Gerenciadores
                     Return resultado
                 End If
 
-                If DTOAssistenteRecebimento.TipoRecebimento = TipoRecebimento.NovaParcela Then
+                If DTOAssistenteRecebimento.TipoRecebimento = TipoRecebimento.TotalParcelas Then
                     If DTOAssistenteRecebimento.ValorJurosPreDatado > 0 Then
                         Call GravaNovaParcelaProposta(DTOAssistenteRecebimento)
                     End If
