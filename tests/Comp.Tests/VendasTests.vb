@@ -131,4 +131,37 @@ Public Class VendasTests
 
         Assert.Equal({"C245 2 1500", "D245 1 300"}, resumo.Select(Function(r) $"{r.codObra} {r.quantidade} {r.valorTotal}"))
     End Sub
+
+    ''' <summary>
+    ''' 018 GerRecebimento's checks of a receipt's sale and proposal instalments: a positive discount is held to the user's
+    ''' limit for discounts in instalment receipts (type 22, here 5 % at company level), taken on the net plus the surcharge
+    ''' for a sale and on the net alone for a proposal; a missing instalment is named.
+    ''' </summary>
+    <Fact>
+    Public Sub DescontoNoRecebimentoDeParcelasSegueAAlcadaDoUsuario()
+        _banco.Executar("INSERT INTO Alcada (Empresa_alc, Login_alc, Tipo_alc, Valor_alc, TipoValor_alc) VALUES (4107, 'U4107', 22, 5, 0)")
+        _banco.Executar("INSERT INTO ContasReceber (Empresa_prc, Obra_Prc, NumVend_prc, NumParc_Prc, Tipo_Prc, NumParcGer_Prc) VALUES (4107, 'RA1', 1, 1, 'P', 1), (4107, 'RA1', 1, 2, 'P', 2)")
+        _banco.Executar("INSERT INTO PropostaVenda (NumProp_pven, Empresa_pven, Obra_pven) VALUES (41070, 4107, 'RA1')")
+        _banco.Executar("INSERT INTO PropostaParcela (NumProp_ppar, Tipo_pPar, NumParc_ppar, NumParcGer_ppar) VALUES (41070, 'P', 1, 1)")
+        Dim parcela = Function(contrato As Integer, numero As Integer, desconto As Double, liquido As Double, acrescimo As Double) New Talledex.UAU.Vendas.DTOs.Recebimento.DTORecebimentoParcela With {
+            .Obra = "RA1", .ObraFiscal = "RA1", .NumVenda = contrato, .NumParc = numero, .NumParcGer = numero, .TipoParc = "P", .ValorPrincLanc = 1000,
+            .ValorDescontoLanc = desconto, .ValorLiquidoReceber = liquido, .ValorAcrescimoLanc = acrescimo}
+        Dim validar = Function(funcao As String, parcelas As Talledex.UAU.Vendas.DTOs.Recebimento.DTORecebimentoParcela())
+                          Dim recebimento As New Talledex.UAU.Vendas.DTOs.Recebimento.DTOAssistenteRecebimento With {.Empresa = 4107, .UsuarioLogado = "U4107"}
+                          recebimento.Parcelas.AddRange(parcelas)
+                          Dim metodo = GetType(Talledex.UAU.Vendas.Gerenciadores.GerRecebimento).GetMethod(funcao, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic)
+                          Return CStr(metodo.Invoke(New Talledex.UAU.Vendas.Gerenciadores.GerRecebimento, New Object() {recebimento, True}))
+                      End Function
+        Const semAlcada = "O usuário não tem alçada para aplicar o desconto no recebimento da parcela!"
+
+        ' 50 on a net of 900 and a surcharge of 100 is 5 % of the sale's base; 60 on 1000 is 6 %.
+        Dim venda = validar("ValidarRecebimentoVendaParcelas", {parcela(1, 1, 50, 900, 100), parcela(1, 2, 60, 1000, 0), parcela(1, 9, 0, 1000, 0)})
+        Assert.DoesNotContain("[4107]-[RA1]-[1]-[1]-[1]-[P] " & semAlcada, venda)
+        Assert.Contains("[4107]-[RA1]-[1]-[2]-[2]-[P] " & semAlcada, venda)
+        Assert.Contains("[4107]-[RA1]-[1]-[9]-[9]-[P] A parcela informada não existe em contas a receber!", venda)
+
+        ' The same discount on a proposal's instalment is 50 on 900, over the limit.
+        Dim proposta = validar("ValidaRecebimentoPropostaParcelas", {parcela(41070, 1, 50, 900, 100)})
+        Assert.Contains("[4107]-[RA1]-[41070]-[1]-[1]-[P] " & semAlcada, proposta)
+    End Sub
 End Class

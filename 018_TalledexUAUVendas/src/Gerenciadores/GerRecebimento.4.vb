@@ -82,7 +82,7 @@ Partial Public Class GerRecebimento
                     ' case. Any other value, including the empty default, turns it off.
                     lancarContabil = IIf(gerConfig.ConsultaConfigEmpresa(DTOAssistenteRecebimento.Empresa, "WHistoricoContabil", "").ToUpper <> "SIM", False, True)
                 End Using
-                Using objBoleto As New GerBoleto
+                Using objBoleto As New Boletos.GerBoleto
                     'Tratamento para remover quebra de linha dos campos de mensagem.
                     If Not String.IsNullOrWhiteSpace(DTOAssistenteRecebimento.HistContabil) Then
                         ' The cleaned value is written back into the caller's DTO. Line breaks in
@@ -99,7 +99,7 @@ Partial Public Class GerRecebimento
                         Using objBanco As New GerBanco
                             ' The bank is looked up only when Banco is not blank. A blank bank is
                             ' handled by the completeness rules further down.
-                            Dim bancoConsultado As Banco = objBanco.ConsultarBancoPorChave(DTOAssistenteRecebimento.Banco)
+                            Dim bancoConsultado As Bancos = objBanco.ConsultarBancoPorChave(DTOAssistenteRecebimento.Banco)
                             If bancoConsultado.RowCount = 0 Then
                                 resultadoValidacao.AddMensagem("O banco informado para controle financeiro não existe.")
                             End If
@@ -114,7 +114,7 @@ Partial Public Class GerRecebimento
                         Using objGerPermissoes As New GerBanco
                             ' The account is looked up under the company and the already-cleaned
                             ' Banco. A result of Nothing means the account does not exist.
-                            Dim contaCorrenteConsultada As ContaCorrente = objGerPermissoes.ConsultaContaCorrente(DTOAssistenteRecebimento.Empresa, DTOAssistenteRecebimento.Banco, DTOAssistenteRecebimento.Conta)
+                            Dim contaCorrenteConsultada As CCorrenteInfo = objGerPermissoes.ConsultaContaCorrente(DTOAssistenteRecebimento.Empresa, DTOAssistenteRecebimento.Banco, DTOAssistenteRecebimento.Conta)
                             If IsNothing(contaCorrenteConsultada) Then
                                 resultadoValidacao.AddMensagem("A conta corrente informada para controle financeiro não existe.")
                             End If
@@ -233,7 +233,7 @@ Partial Public Class GerRecebimento
                                 ' Obra names are compared in upper case, so a different letter
                                 ' case does not count as a different obra.
                                 If obraPossuiPermissao.ToUpper <> linhaParcela.Obra.ToUpper Then
-                                    Dim resultadoPermissao As ResultadoExecucao = objPermissoes.UsuarioPossuiPermissao(DTOAssistenteRecebimento.UsuarioLogado, DTOAssistenteRecebimento.Empresa, linhaParcela.Obra, "FIDESCONTO", EnumPermissaoUAU.Autorizacao_Aprovacao)
+                                    Dim resultadoPermissao As Comp.Seguranca.ValidadePermissao = objPermissoes.UsuarioPossuiPermissao(DTOAssistenteRecebimento.UsuarioLogado, DTOAssistenteRecebimento.Empresa, linhaParcela.Obra, "FIDESCONTO", EnumPermissaoUAU.Autorizacao_Aprovacao)
                                     If resultadoPermissao.TemPermissao = False Then
                                         'Não possui permissão para aplicar desconto na obra informada!
                                         resultadoValidacao.AddMensagem("[" & DTOAssistenteRecebimento.Empresa & "]-[" & linhaParcela.Obra & "]-[" & linhaParcela.NumVenda & "]-[" & linhaParcela.NumParc & "]-[" & linhaParcela.NumParcGer & "]-[" & linhaParcela.TipoParc & "] O usuário não tem permissão para aplicar desconto nessa Obra!")
@@ -310,7 +310,7 @@ Partial Public Class GerRecebimento
                             'Verifica permissão para aplicar desconto
                             Using objPermissoes As New GerPermissoes
                                 If obraPossuiPermissao.ToUpper <> linhaParcela.Obra.ToUpper Then
-                                    Dim resultadoPermissao As ResultadoExecucao = objPermissoes.UsuarioPossuiPermissao(DTOAssistenteRecebimento.UsuarioLogado, DTOAssistenteRecebimento.Empresa, linhaParcela.Obra, "FIDESCONTO", EnumPermissaoUAU.Autorizacao_Aprovacao)
+                                    Dim resultadoPermissao As Comp.Seguranca.ValidadePermissao = objPermissoes.UsuarioPossuiPermissao(DTOAssistenteRecebimento.UsuarioLogado, DTOAssistenteRecebimento.Empresa, linhaParcela.Obra, "FIDESCONTO", EnumPermissaoUAU.Autorizacao_Aprovacao)
                                     If resultadoPermissao.TemPermissao = False Then
                                         'Não possui permissão para aplicar desconto na obra informada!
                                         resultadoValidacao.AddMensagem("[" & DTOAssistenteRecebimento.Empresa & "]-[" & linhaParcela.Obra & "]-[" & linhaParcela.NumVenda & "]-[" & linhaParcela.NumParc & "]-[" & linhaParcela.NumParcGer & "]-[" & linhaParcela.TipoParc & "] O usuário não tem permissão para aplicar desconto nessa Obra!")
