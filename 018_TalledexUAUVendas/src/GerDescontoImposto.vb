@@ -665,10 +665,11 @@ Public Class GerDescontoImposto
 
             ' Valida se existe boleto.
             If Not ValidarMntParcEmBanco(empresa, obra, numVenda, tipoParc, parcela, _
-                                        parcelaGer, EnumeradoresBoleto.OcorrenciaExclusaoBoleto.Nao, False, usuario).Sucesso Then
+                                        parcelaGer, EnumeradoresBoleto.OcorrenciaExclusaoBoleto.DescontoDeImposto, False, usuario).Sucesso Then
                 ' ValidarMntParcEmBanco fails only when the parcel is in bank and the company
                 ' setting WmntParcEmBanco is exactly "Nao". Otherwise it goes on to update
-                ' RecebAuto with OcorrenciaExclusaoBoleto.Nao, without removing the slip fee.
+                ' RecebAuto with OcorrenciaExclusaoBoleto.DescontoDeImposto, without removing the
+                ' slip fee.
                 msgRetorno = msgRetorno & "Já foi emitido boleto para a venda " & numVenda & ", parcela " & _
                              parcelaGer & "." & vbCrLf
             End If
@@ -1560,10 +1561,10 @@ Public Class GerDescontoImposto
             Next
 
             'Exclui os boletos existentes caso seja uma venda com imposto.
-            compGerBoleto.ExcluiBoleto(usuario, EnumeradoresBoleto.TipoBoleto.NFServico)
-            ' Bank slips of both NF types are removed for this user before the old discounts are
-            ' deleted.
-            compGerBoleto.ExcluiBoleto(usuario, EnumeradoresBoleto.TipoBoleto.BoletoNFServico)
+            compGerBoleto.ExcluiBoleto(usuario, EnumeradoresBoleto.TipoBoleto.Venda)
+            ' Unlinked slips of sales and then of proposals are removed before the old discounts
+            ' are deleted.
+            compGerBoleto.ExcluiBoleto(usuario, EnumeradoresBoleto.TipoBoleto.Proposta)
 
             'Deleta os impostos e parcelas já existentes
 

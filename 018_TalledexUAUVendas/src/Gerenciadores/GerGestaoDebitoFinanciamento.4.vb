@@ -81,7 +81,7 @@ Partial Public Class GerGestaoDebitoFinanciamento
                         ' The entry is looked up with the opposite of paramsDto.Operacao: Credito
                         ' loads the Debito row and anything else loads the Credito row. The other
                         ' two methods below use the same key.
-                        _recFin.LoadByPrimaryKey(CShort(paramsDto.Banco), paramsDto.Conta, CShort(paramsDto.Empresa), IIf(paramsDto.Operacao = TipoOperacao.Credito, TipoOperacao.Debito, TipoOperacao.Credito), CInt(paramsDto.NumeroEntradaSaida))
+                        _recFin.LoadByPrimaryKey(CShort(paramsDto.Banco), paramsDto.Conta, CShort(paramsDto.Empresa), IIf(paramsDto.Operacao = Enumeradores.EnumeradoresVenda.EntradaSaida.Entrada, Enumeradores.EnumeradoresVenda.EntradaSaida.Saida, Enumeradores.EnumeradoresVenda.EntradaSaida.Entrada), CInt(paramsDto.NumeroEntradaSaida))
                         ' If the inverted-operation entry has no row, nothing is written, even
                         ' when a processed recognition exists.
                         If _recFin.RowCount > 0 Then
@@ -126,7 +126,7 @@ Partial Public Class GerGestaoDebitoFinanciamento
             Using eCtrFinR As New EntSaiEmpAplic
                 ' This uses the same inverted-operation key as the other methods, so every method
                 ' reads and writes the same entry.
-                eCtrFinR.LoadByPrimaryKey(CShort(paramsDto.Banco), paramsDto.Conta, CShort(paramsDto.Empresa), IIf(paramsDto.Operacao = TipoOperacao.Credito, TipoOperacao.Debito, TipoOperacao.Credito), CInt(paramsDto.NumeroEntradaSaida))
+                eCtrFinR.LoadByPrimaryKey(CShort(paramsDto.Banco), paramsDto.Conta, CShort(paramsDto.Empresa), IIf(paramsDto.Operacao = Enumeradores.EnumeradoresVenda.EntradaSaida.Entrada, Enumeradores.EnumeradoresVenda.EntradaSaida.Saida, Enumeradores.EnumeradoresVenda.EntradaSaida.Entrada), CInt(paramsDto.NumeroEntradaSaida))
                 If eCtrFinR.RowCount > 0 Then
                     eCtrFin = eCtrFinR.GetInfoData
                     With eCtrFin
@@ -173,7 +173,7 @@ Partial Public Class GerGestaoDebitoFinanciamento
                                 If repVoltaPlan.RowCount = 0 Then
                                     Dim resultado As New ResultadoExecucao
                                     Dim gEF As New GerFechamFiscal
-                                    resultado = gEF.FechouCaixaContabil(paramsDto.Data, TipoCaixa.BCCC, paramsDto.Empresa, paramsDto.Data, CaixaFisico.BCCC, paramsDto.Banco, paramsDto.Conta, True)
+                                    resultado = gEF.FechouCaixaContabil(paramsDto.Data, Enumeradores.Origem.EntradasSaidas, paramsDto.Empresa, paramsDto.Data, 0, paramsDto.Banco, paramsDto.Conta, True)
                                     ' Obra_es is set only when the check reports success. On
                                     ' failure the entry keeps its site and a comment explains why.
                                     If resultado.Sucesso Then
@@ -185,19 +185,19 @@ Partial Public Class GerGestaoDebitoFinanciamento
                                         ' suffix is the opposite operation. The result is
                                         ' "<prefix> Banco-Conta-NumeroEntradaSaida-<opposite
                                         ' operation>".
-                                        Dim strTextoSelecao As String = IIf(paramsDto.Operacao = TipoOperacao.Debito, "ContFinanceiroEntrada ", "ContFinanceiroSaida ") & paramsDto.Banco & "-" & paramsDto.Conta & "-" & paramsDto.NumeroEntradaSaida & "-" & IIf(paramsDto.Operacao = TipoOperacao.Debito, TipoOperacao.Credito, TipoOperacao.Debito)
+                                        Dim strTextoSelecao As String = IIf(paramsDto.Operacao = Enumeradores.EnumeradoresVenda.EntradaSaida.Saida, "ContFinanceiroEntrada ", "ContFinanceiroSaida ") & paramsDto.Banco & "-" & paramsDto.Conta & "-" & paramsDto.NumeroEntradaSaida & "-" & IIf(paramsDto.Operacao = Enumeradores.EnumeradoresVenda.EntradaSaida.Saida, Enumeradores.EnumeradoresVenda.EntradaSaida.Entrada, Enumeradores.EnumeradoresVenda.EntradaSaida.Saida)
                                         geranx.InserirComentario(GerAnexo.TipoComentario.Tarefa, strTextoSelecao, strTextoComentario, Now, paramsDto.Usuario, CInt(paramsDto.Empresa), Nothing, CType(1, GerAnexo.TipoSelecaoComentario), Nothing)
                                         geranx.AtualizarVinculos(GerAnexo.TipoAnexo.Comentario, strTextoSelecao, paramsDto.Empresa, True)
                                     End If
                                 Else
                                     Dim strTextoComentario As String = "Controle financeiro de juros de obra reconhecido, contudo, obra não atualizada para a obra da venda principal pois, existe volta de planejamento de insumo para o mês da venda principal."
-                                    Dim strTextoSelecao As String = IIf(paramsDto.Operacao = TipoOperacao.Debito, "ContFinanceiroEntrada ", "ContFinanceiroSaida ") & paramsDto.Banco & "-" & paramsDto.Conta & "-" & paramsDto.NumeroEntradaSaida & "-" & IIf(paramsDto.Operacao = TipoOperacao.Debito, TipoOperacao.Credito, TipoOperacao.Debito)
+                                    Dim strTextoSelecao As String = IIf(paramsDto.Operacao = Enumeradores.EnumeradoresVenda.EntradaSaida.Saida, "ContFinanceiroEntrada ", "ContFinanceiroSaida ") & paramsDto.Banco & "-" & paramsDto.Conta & "-" & paramsDto.NumeroEntradaSaida & "-" & IIf(paramsDto.Operacao = Enumeradores.EnumeradoresVenda.EntradaSaida.Saida, Enumeradores.EnumeradoresVenda.EntradaSaida.Entrada, Enumeradores.EnumeradoresVenda.EntradaSaida.Saida)
                                     geranx.InserirComentario(GerAnexo.TipoComentario.Tarefa, strTextoSelecao, strTextoComentario, Now, paramsDto.Usuario, CInt(paramsDto.Empresa), Nothing, CType(1, GerAnexo.TipoSelecaoComentario), Nothing)
                                     geranx.AtualizarVinculos(GerAnexo.TipoAnexo.Comentario, strTextoSelecao, paramsDto.Empresa, True)
                                 End If
                             Else
                                 Dim strTextoComentario As String = "Controle financeiro de juros de obra reconhecido, contudo, obra não atualizada para a obra da venda principal pois, o mês da venda está fora do período de vigência da obra."
-                                Dim strTextoSelecao As String = IIf(paramsDto.Operacao = TipoOperacao.Debito, "ContFinanceiroEntrada ", "ContFinanceiroSaida ") & paramsDto.Banco & "-" & paramsDto.Conta & "-" & paramsDto.NumeroEntradaSaida & "-" & IIf(paramsDto.Operacao = TipoOperacao.Debito, TipoOperacao.Credito, TipoOperacao.Debito)
+                                Dim strTextoSelecao As String = IIf(paramsDto.Operacao = Enumeradores.EnumeradoresVenda.EntradaSaida.Saida, "ContFinanceiroEntrada ", "ContFinanceiroSaida ") & paramsDto.Banco & "-" & paramsDto.Conta & "-" & paramsDto.NumeroEntradaSaida & "-" & IIf(paramsDto.Operacao = Enumeradores.EnumeradoresVenda.EntradaSaida.Saida, Enumeradores.EnumeradoresVenda.EntradaSaida.Entrada, Enumeradores.EnumeradoresVenda.EntradaSaida.Saida)
                                 geranx.InserirComentario(GerAnexo.TipoComentario.Tarefa, strTextoSelecao, strTextoComentario, Now, paramsDto.Usuario, CInt(paramsDto.Empresa), Nothing, CType(1, GerAnexo.TipoSelecaoComentario), Nothing)
                                 geranx.AtualizarVinculos(GerAnexo.TipoAnexo.Comentario, strTextoSelecao, paramsDto.Empresa, True)
                             End If
@@ -222,7 +222,7 @@ Partial Public Class GerGestaoDebitoFinanciamento
         Dim eCtrFinR As New EntSaiEmpAplic
         Dim eCtrFin As New EntSaiEmpAplicInfo
         Try
-            eCtrFinR.LoadByPrimaryKey(CShort(paramsDTO.Banco), paramsDTO.Conta, CShort(paramsDTO.Empresa), IIf(paramsDTO.Operacao = TipoOperacao.Credito, TipoOperacao.Debito, TipoOperacao.Credito), CInt(paramsDTO.NumeroEntradaSaida))
+            eCtrFinR.LoadByPrimaryKey(CShort(paramsDTO.Banco), paramsDTO.Conta, CShort(paramsDTO.Empresa), IIf(paramsDTO.Operacao = Enumeradores.EnumeradoresVenda.EntradaSaida.Entrada, Enumeradores.EnumeradoresVenda.EntradaSaida.Saida, Enumeradores.EnumeradoresVenda.EntradaSaida.Entrada), CInt(paramsDTO.NumeroEntradaSaida))
             If eCtrFinR.RowCount > 0 Then
                 eCtrFin = eCtrFinR.GetInfoData
                 ' Unlike AtualizarControleFinanceiro, this method assigns the client without

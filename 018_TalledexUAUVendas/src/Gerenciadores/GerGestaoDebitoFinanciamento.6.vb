@@ -140,7 +140,7 @@ Namespace Gerenciadores
 
                     'AtualizarStatusRecebAuto
                     sqlDelete.Clear()
-                    sqlDelete.AppendLine($"{gerVendaComp.AtualizarStatusRecebAuto(paramsDto.EmpresaVendaDestino, paramsDto.ObraVendaDestino, paramsDto.NumeroVendaDestino, paramsDto.NumParcDestino, paramsDto.NumParcGerDestino, paramsDto.TipoParcDestino, 0, "", 0, 0, Comp.EnumeradoresBoleto.OcorrenciaExclusaoBoleto.IsJurosObra, paramsDto.Usuario, False)};")
+                    sqlDelete.AppendLine($"{gerVendaComp.AtualizarStatusRecebAuto(paramsDto.EmpresaVendaDestino, paramsDto.ObraVendaDestino, paramsDto.NumeroVendaDestino, paramsDto.NumParcDestino, paramsDto.NumParcGerDestino, paramsDto.TipoParcDestino, 0, "", 0, 0, Comp.EnumeradoresBoleto.OcorrenciaExclusaoBoleto.ParcelaExcluidaEmContasReceber, paramsDto.Usuario, False)};")
                     sqlUpdateAtualizacao.Append(sqlDelete.ToString)
 
                     'LiquidacoesProrrogacoes - ParcelaProRR

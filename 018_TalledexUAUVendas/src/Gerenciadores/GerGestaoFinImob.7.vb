@@ -232,8 +232,8 @@ Namespace Gerenciadores
 
 					' Bank slip removal runs after the commit and is not part of the transaction.
 					geradorBoleto = New GerBoleto
-					geradorBoleto.ExcluiBoleto(usuarioLogado, Comp.EnumeradoresBoleto.TipoBoleto.REGISTRO)
-					geradorBoleto.ExcluiBoleto(usuarioLogado, Comp.EnumeradoresBoleto.TipoBoleto.SEGUNDA_VIA)
+					geradorBoleto.ExcluiBoleto(usuarioLogado, Comp.EnumeradoresBoleto.TipoBoleto.Venda)
+					geradorBoleto.ExcluiBoleto(usuarioLogado, Comp.EnumeradoresBoleto.TipoBoleto.Proposta)
 
 				End If
 

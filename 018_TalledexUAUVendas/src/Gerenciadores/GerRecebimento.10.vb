@@ -500,8 +500,8 @@ Partial Public Class GerRecebimento
                 ' Boleto records are removed only in the mode where this method owns and has
                 ' committed the transaction.
                 Dim GerBoleto As New Comp.Boletos.GerBoleto()
-                GerBoleto.ExcluiBoleto(DTOAssistenteRecebimento.UsuarioLogado, TipoBoleto.BoletoCaixa)
-                GerBoleto.ExcluiBoleto(DTOAssistenteRecebimento.UsuarioLogado, TipoBoleto.BoletoOutros)
+                GerBoleto.ExcluiBoleto(DTOAssistenteRecebimento.UsuarioLogado, TipoBoleto.Venda)
+                GerBoleto.ExcluiBoleto(DTOAssistenteRecebimento.UsuarioLogado, TipoBoleto.Proposta)
             End If
 
             ' Parcelas must hold at least one item here: And does not short-circuit, so Item(0) is

@@ -303,7 +303,7 @@ Partial Public Class GerRecebimento
                 ' For intermediary receipts, the boleto number and the exclusion reason are
                 ' carried into the receipt.
                 dtoRecebimento.SeuNumeroBoleto = dtoRecebimentoSimplificado.SeuNumeroBoleto
-                dtoRecebimento.MotivoExclusaoBoleto = Comp.EnumeradoresBoleto.OcorrenciaExclusaoBoleto.ClienteRetirouTerceiroPagaFicoTerminalParceiros
+                dtoRecebimento.MotivoExclusaoBoleto = Comp.EnumeradoresBoleto.OcorrenciaExclusaoBoleto.RecebimentoEletronico
             End If
 
             'RealizarRecebimento
