@@ -131,4 +131,55 @@ Public Class VendasTests
 
         Assert.Equal({"C245 2 1500", "D245 1 300"}, resumo.Select(Function(r) $"{r.codObra} {r.quantidade} {r.valorTotal}"))
     End Sub
+
+    ''' <summary>
+    ''' 018 GerGestaoDebitoFinanciamento.AtualizarControleFinanceiro (private; its caller, the recognition of construction
+    ''' interest in GerGestaoDebitoFinanciamento.vb, is kept out): a credit operation (0) takes the outflow entry (EntSai 1)
+    ''' of the bank and number, gives it the sale's client and, with the account open for the date, the sale's site.
+    ''' </summary>
+    <Fact>
+    Public Sub ControleFinanceiroDeJurosDeObraDeCreditoTomaASaidaEAObraDaVendaComAContaAberta()
+        _banco.Executar("INSERT INTO Obras (Empresa_obr, Cod_obr, DtIni_obr, DtFim_obr) VALUES (57, 'JO1', '2026-01-01', '2026-12-31')")
+        For Each entSai In {0, 1}
+            _banco.Executar($"INSERT INTO EntSaiEmpAplic (Banco_es, Conta_es, Empresa_es, EntSai_es, Num_es, Obra_es, ClienteVenda_es, Data_es, DataCad_es) VALUES (5, 'C57', 57, {entSai}, 7, 'ANT', 1, '2026-03-15', '2026-03-15')")
+        Next
+
+        AtualizarControleFinanceiroDeJurosDeObra(57, "JO1", operacao:=0)
+
+        Assert.Equal("JO1 81", CStr(_banco.Consultar("SELECT Obra_es + ' ' + CAST(ClienteVenda_es AS VARCHAR(10)) FROM EntSaiEmpAplic WHERE Empresa_es = 57 AND EntSai_es = 1")))
+        Assert.Equal("ANT 1", CStr(_banco.Consultar("SELECT Obra_es + ' ' + CAST(ClienteVenda_es AS VARCHAR(10)) FROM EntSaiEmpAplic WHERE Empresa_es = 57 AND EntSai_es = 0")))
+    End Sub
+
+    ''' <summary>
+    ''' The same with the entry's bank account closed (a fiscal closing of kind 5 for that bank and account after the
+    ''' date): the site stays, and a task comment is written on the entry's selection.
+    ''' </summary>
+    <Fact>
+    Public Sub ControleFinanceiroDeJurosDeObraComAContaFechadaGuardaAObraEComenta()
+        _banco.Executar("INSERT INTO Obras (Empresa_obr, Cod_obr, DtIni_obr, DtFim_obr) VALUES (58, 'JO2', '2026-01-01', '2026-12-31')")
+        _banco.Executar("INSERT INTO EntSaiEmpAplic (Banco_es, Conta_es, Empresa_es, EntSai_es, Num_es, Obra_es, ClienteVenda_es, Data_es, DataCad_es) VALUES (5, 'C58', 58, 1, 7, 'ANT', 1, '2026-03-15', '2026-03-15')")
+        _banco.Executar("INSERT INTO FechaFiscalBancoConta (ContabilSocietario_ffbc, Conta_ffbc, Data_ffbc, Empresa_ffbc, NumBanco_ffbc, TipoFef_ffbc) VALUES (0, 'C58', '2026-03-20', 58, 5, 5)")
+
+        AtualizarControleFinanceiroDeJurosDeObra(58, "JO2", operacao:=0)
+
+        Assert.Equal("ANT 81", CStr(_banco.Consultar("SELECT Obra_es + ' ' + CAST(ClienteVenda_es AS VARCHAR(10)) FROM EntSaiEmpAplic WHERE Empresa_es = 58 AND EntSai_es = 1")))
+        Assert.Contains("do controle está fechada para sua data", CStr(_banco.Consultar("SELECT Comentario_Com FROM Comentario WHERE NumDoc_Com = 'ContFinanceiroSaida 5-C58-7-1'")))
+    End Sub
+
+    Private Sub AtualizarControleFinanceiroDeJurosDeObra(ByVal empresa As Integer, ByVal obra As String, ByVal operacao As Integer)
+        Dim dto As New Talledex.UAU.Vendas.DTOs.DTOReconhecimentoFinanceiro With {
+            .Empresa = empresa, .Banco = 5, .Conta = "C" & empresa, .NumeroEntradaSaida = 7, .Operacao = operacao,
+            .CodigoCliente = 81, .CodigoDaObra = obra, .Data = New Date(2026, 3, 15), .Usuario = "TESTES"}
+        ' The closing check writes its dates day first, as the site's culture (pt-BR) reads them.
+        Dim cultura = Threading.Thread.CurrentThread.CurrentCulture
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("pt-BR")
+        Try
+            GetType(Talledex.UAU.Vendas.Gerenciadores.GerGestaoDebitoFinanciamento).GetMethod("AtualizarControleFinanceiro",
+                Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(New Talledex.UAU.Vendas.Gerenciadores.GerGestaoDebitoFinanciamento, {dto})
+        Catch ex As Reflection.TargetInvocationException
+            Throw ex.InnerException
+        Finally
+            Threading.Thread.CurrentThread.CurrentCulture = cultura
+        End Try
+    End Sub
 End Class
