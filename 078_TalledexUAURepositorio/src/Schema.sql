@@ -21132,6 +21132,27 @@ INNER JOIN vwDadosProc ON vwDadosProc.Empresa_dproc = Itens_Proc.Empresa_item AN
 LEFT JOIN OrdemCompra AS oc ON oc.Empresa_Ocp = vwDadosProc.Empresa_dproc AND oc.Obra_Ocp = vwDadosProc.Obra_dproc AND oc.NumeroOC_Ocp = vwDadosProc.NumOc_dproc
 LEFT JOIN PesEndereco ON PesEndereco.CodPes_pend = vwDadosProc.CodForn_dproc AND PesEndereco.Tipo_pend = 0
 LEFT JOIN Cotacao ON Cotacao.Empresa_cot = vwDadosProc.Empresa_dproc AND Cotacao.Num_cot = oc.NumCot_Ocp;
+-- The instalments to receive, each with EmBancoPrc: 1 when it is at the bank, an open boleto (a RecebAuto row with
+-- Status_Rea 0) standing for it, else 0; the same rows as 004's GerPropostaVenda.ConsultarPropostaParcelaBoleto gives
+-- for a proposal's instalments from PropostaRecebAuto.
+CREATE VIEW [VwContasReceberBoleto] AS
+SELECT ContasReceber.*, CASE WHEN RecebAuto.Empresa_rea IS NULL THEN 0 ELSE 1 END AS EmBancoPrc
+FROM ContasReceber
+LEFT JOIN (SELECT DISTINCT Empresa_rea, ObraPrc_Rea, NumVendPrc_Rea, NumParcPrc_Rea, NumParcGerPrc_Rea, TipoPrc_Rea
+           FROM RecebAuto WHERE Status_Rea = 0) AS RecebAuto
+       ON RecebAuto.Empresa_rea = ContasReceber.Empresa_prc AND RecebAuto.ObraPrc_Rea = ContasReceber.Obra_Prc
+      AND RecebAuto.NumVendPrc_Rea = ContasReceber.NumVend_prc AND RecebAuto.NumParcPrc_Rea = ContasReceber.NumParc_Prc
+      AND RecebAuto.NumParcGerPrc_Rea = ContasReceber.NumParcGer_Prc AND RecebAuto.TipoPrc_Rea = ContasReceber.Tipo_Prc;
+-- The instalments of the sales' receivable portfolios still in their operation (not excluded), with the portfolio
+-- contract's number and the charge settings its charge group gives the instalment's company and work.
+CREATE VIEW [vwVendaCarteira_status_parcela_operacao] AS
+SELECT vcr.Empresa_vcr, vcr.Obra_vcr, vcr.NumVend_vcr, vcr.Tipo_vcr, vcr.NumParc_vcr, vcr.NumParcGer_vcr, vc.NumeroContrato_vc,
+       crgco.NumPcbAvulso_crgco, crgco.NumPcbPix_crgco, crgco.NumPcbRemessa_crgco
+FROM VendaCarteiraReceberRecebida AS vcr
+INNER JOIN VendaCarteira AS vc ON vc.Id_vc = vcr.Idvc_vcr
+LEFT JOIN CessaoRecebiveisGrupoCobrancaObra AS crgco
+       ON crgco.IdCrgc_crgco = vc.IdCrgc_vc AND crgco.Empresa_crgco = vcr.Empresa_vcr AND crgco.Obra_crgco = vcr.Obra_vcr
+WHERE vcr.Excluida_vcr = 0;
 -- The keys of a list of 'empresa-obra/numero' items separated by @Separador ('1-OB01/20,1-OB01/21').
 CREATE FUNCTION [fn_ListEmpObrNum] (@Lista VARCHAR(MAX), @Separador VARCHAR(1))
 RETURNS TABLE AS RETURN (
