@@ -125,8 +125,8 @@ Public Class EnumeradoresBoleto
     Public Enum TipoBoleto
         Venda = 0
         Proposta = 1
-        Titulo = 2
-        Baixa_AR = 3
+        Titulo = Venda
+        Baixa_AR = Proposta
     End Enum
 
     Public Enum TipoAgrupamento
