@@ -44,6 +44,7 @@ Public Class GerAlcada
         AprovacaoRequisicaoFaturamentoDireto
         CapeModificadoAutorizacao
         Todos
+        eReqFatDireto = AprovacaoRequisicaoFaturamentoDireto
     End Enum
 
     ''' <summary>

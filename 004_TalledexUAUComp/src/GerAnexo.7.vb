@@ -26,6 +26,8 @@ Partial Public Class GerAnexo
         Questionario = 8
         Ocorrencia = 16
         Art = 32
+        Pedido = Comentario
+        eObSuprimentos = Comentario
     End Enum
 
     Public Enum TipoValor
@@ -73,6 +75,10 @@ Partial Public Class GerAnexo
         Vinculado = 18
         ALT_VENC_PARC = 19
         GeraAnexoEntregas = 20
+        ePedido = Interna
+        Alterado = Interna
+        Contrato = Interna
+        Processo = Interna
     End Enum
 
     Public Enum TipoAtualizacaoAnexo

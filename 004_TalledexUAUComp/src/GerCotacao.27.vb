@@ -58,6 +58,7 @@ Partial Public Class GerCotacao
         Entrega = 1
         Cotacao = 2
         EmissaoNF = 3
+        eSobreRecebimento = Entrega
     End Enum
 
     ' novas constantes de carência de pagamento
@@ -66,6 +67,7 @@ Partial Public Class GerCotacao
         Antes_Entrega = 1
         Depois_Emissao = 2
         Antes_Emissao = 3
+        eDataEntrega = Depois_Entrega
     End Enum
 
 

@@ -9,6 +9,7 @@ Partial Public Class GerListaPrecoReferencia
     Public Enum EnumTipoListaPreco
         Basica
         AcordoCorporativo
+        AcordoCorp = AcordoCorporativo
     End Enum
 
     Public Enum EnumAltListaForn

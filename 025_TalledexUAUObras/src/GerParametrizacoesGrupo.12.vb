@@ -123,6 +123,15 @@ Partial Public Class GerParametrizacoesGrupo
             Throw
         End Try
     End Function
+    Public Enum EnAprovacoesIntensPedido
+        Aprovado = 2
+    End Enum
+
+    Public Enum EnPedidoPreco
+        Aprovado = 0
+        NaoAprovado = 1
+    End Enum
+
     ''' <summary>
     ''' intOperacao selects the action: 1 inserts an approval, 0 deletes approvals, 2 and 3 set the
     ''' Confirmado flag on material and service rows. Any other value does nothing.

@@ -934,7 +934,7 @@ Namespace Classes
                     itemReqCot.NomeFantasia = recordSetItensReqCompra.Fields("NomeFant_Pes").Value & ""
 
                     'CPF fornecedor
-                    itemReqCot.CpfFornecedor = Comp.MetodosGerais.FormatarCpfCnpj(recordSetItensReqCompra.Fields("cpf_pes").Value & "", recordSetItensReqCompra.Fields("tipo_pes").Value)
+                    itemReqCot.CpfFornecedor = Comp.MetodosGerais.FormatarCpfCnpj(recordSetItensReqCompra.Fields("cpf_pes").Value & "", recordSetItensReqCompra.Fields("tipo_pes").Value, False)
 
                     'Email fornecedor
                     itemReqCot.EmailFornecedor = recordSetItensReqCompra.Fields("Email_pes").Value & ""
