@@ -379,7 +379,7 @@ Partial Public Class GerParametrizacoesGrupo
                                                      .Empresa_temp,
                                                      .Obra_temp,
                                                      .Insumo_temp,
-                                                     strLocalAlteracao, .NumPedido_temp, .ItemPed_Temp, -1)
+                                                     strLocalAlteracao, .NumPedido_temp, usuario, .ItemPed_Temp)
 
                         End If
                     End With
