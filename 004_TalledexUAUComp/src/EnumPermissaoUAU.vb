@@ -1,5 +1,6 @@
 ''' <summary>
 ''' Values other than -1 are distinct powers of two and combine with Or. -1 has every bit set.
+''' A member set to another member names the same right.
 ''' </summary>
 Public Enum EnumPermissaoUAU
     SemValorAtribuido = -1
@@ -15,4 +16,8 @@ Public Enum EnumPermissaoUAU
     InclusaoOuInativacao = 512
     AderirRatearRenegociar = 1024
     Conceder = 2048
+    Leitura = Consulta
+    LeituraComEscrita = Alteracao
+    SalvarProposta = Alteracao
+    AprovarPropostas = Autorizacao_Aprovacao
 End Enum

@@ -83,11 +83,11 @@ Namespace Proposta
                     If params.AlterarDatasProposta Then
 
 
-                        objProposta = propostaNegocios.ConsultarPropostaBoleto(params.NumeroProposta, params.UsuarioLogin)
+                        objProposta = propostaNegocios.ConsultarPropostaBoleto(params.NumeroProposta, params.UsuarioLogin, False)
                         propostaNegocios.ExcluirBoletosDaProposta(objProposta, params.UsuarioLogin)
                         propostaNegocios.InicializaDicionario()
 
-                        propostaNegocios.AdicionaPlanoIdx(params.PlanoIndexador)
+                        propostaNegocios.AdicionaPlanoIdx(params.PlanoIndexador, True)
                         propostaNegocios.AlterarDatasProposta(params.NumeroProposta, Format(params.DtCadastro, "dd/MM/yyyy"), Format(Now(), "dd/MM/yyyy"), True, True, True, True, True, False)
 
                     End If
