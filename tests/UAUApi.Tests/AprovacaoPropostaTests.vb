@@ -22,21 +22,25 @@ Public Class AprovacaoPropostaTests
             "INSERT INTO ObrUsr (Usr_uo, Emp_uo, Obr_uo) SELECT 'TESTES', 32720, 'AP1' WHERE NOT EXISTS (SELECT 1 FROM ObrUsr WHERE Emp_uo = 32720)",
             "INSERT INTO Pessoas (Cod_pes, Nome_pes) SELECT 32720, 'Corretor 32720' WHERE NOT EXISTS (SELECT 1 FROM Pessoas WHERE Cod_pes = 32720)",
             "INSERT INTO Prospect (Num_ppt, Nome_ppt, Tipo_ppt, DataCad_ppt, UsrCad_ppt, CodPesRespons_ppt) SELECT 32720, 'Ana 32720', 0, '2024-03-01', 'TESTES', 32720 WHERE NOT EXISTS (SELECT 1 FROM Prospect WHERE Num_ppt = 32720)",
+            "INSERT INTO Finalidade (Num_fin, Descr_fin) SELECT 32720, 'Moradia' WHERE NOT EXISTS (SELECT 1 FROM Finalidade WHERE Num_fin = 32720)",
+            "INSERT INTO Divulgacao (Cod_dvg, Descr_dvg) SELECT 32720, 'Jornal' WHERE NOT EXISTS (SELECT 1 FROM Divulgacao WHERE Cod_dvg = 32720)",
+            "INSERT INTO TabNBS (Codigo_nbs, Descr_nbs) SELECT '32720', 'Obras' WHERE NOT EXISTS (SELECT 1 FROM TabNBS WHERE Codigo_nbs = '32720')",
+            "INSERT INTO CodigoServicoFiscal (Num_csf, CodigoNbs_csf) SELECT 32720, '32720' WHERE NOT EXISTS (SELECT 1 FROM CodigoServicoFiscal WHERE Num_csf = 32720)",
             "INSERT INTO PlanProd (Empresa_ppl, Obra_ppl, Prod_ppl, Contrato_ppl, Item_ppl, QtdeVen_ppl, Controle_ppl) SELECT 32720, 'AP1', 32720, 1, '1', 10, 0 WHERE NOT EXISTS (SELECT 1 FROM PlanProd WHERE Empresa_ppl = 32720)",
-            "INSERT INTO Parcelas (Tipo_par, Descricao_par, AtInat_par) SELECT 'E', 'Entrada', 0 WHERE NOT EXISTS (SELECT 1 FROM Parcelas WHERE Tipo_par = 'E')",
+            "INSERT INTO Parcelas (Tipo_par, Descricao_par, AtInat_par) SELECT 'A72', 'Entrada', 0 WHERE NOT EXISTS (SELECT 1 FROM Parcelas WHERE Tipo_par = 'A72')",
             "INSERT INTO TipoVenc (Cod_tv, Descr_tv, AtInat_tv) SELECT 'M', 'Mensal', 0 WHERE NOT EXISTS (SELECT 1 FROM TipoVenc WHERE Cod_tv = 'M')",
             "INSERT INTO Indices (Cod_idx, Descr_idx, AtInat_idx) SELECT 'I3272', 'I3272', 0 WHERE NOT EXISTS (SELECT 1 FROM Indices WHERE Cod_idx = 'I3272')",
-            "INSERT INTO PropostaVenda (NumProp_pven, Empresa_pven, Obra_pven, ValorTot_pven, Desconto_pven, Acrescimo_pven, Status_pven, Periodo_pven, CodPesVendedor_pven, NumPptCliente_pven, UsrCad_pven, DataCad_pven, DataBaseResiduo_pven, DataProposta_pven, DataIniContrato_pven, DataFimContrato_pven) " &
-                $"VALUES ({numero}, 32720, 'AP1', 100000, 0, 0, 1, 10, 32720, 32720, 'TESTES', '2024-03-01', '2024-03-01', '2024-03-01', '2024-03-01', '2025-03-01')",
+            "INSERT INTO PropostaVenda (NumProp_pven, Empresa_pven, Obra_pven, ValorTot_pven, Desconto_pven, Acrescimo_pven, Status_pven, Periodo_pven, NumFin_pven, CodDvg_pven, NumCsf_pven, CodPesVendedor_pven, NumPptCliente_pven, UsrCad_pven, DataCad_pven, DataBaseResiduo_pven, DataProposta_pven, DataIniContrato_pven, DataFimContrato_pven) " &
+                $"VALUES ({numero}, 32720, 'AP1', 100000, 0, 0, 1, 10, 32720, 32720, 32720, 32720, 32720, 'TESTES', '2024-03-01', '2024-03-01', '2024-03-01', '2024-03-01', '2025-03-01')",
             $"INSERT INTO UnidadePer (Empresa_unid, Obra_unid, Prod_unid, NumPer_unid, Qtde_unid, Vendido_unid, Identificador_unid) VALUES (32720, 'AP1', 32720, {numero}, 1, 3, 'AP-{numero}')",
             $"INSERT INTO PropostaItens (NumProp_pit, Empresa_pit, Prod_pit, NumPer_pit, Contrato_pit, Item_pit, PrecoProd_pit, Qtde_pit) VALUES ({numero}, 32720, 32720, {numero}, 1, '1', 100000, 1)",
             $"INSERT INTO PropostaClientes (NumProp_pcli, NumPptCliente_pcli, PorcTitular_pcli, Tipo_pcli, EmiteBoleto_pcli) VALUES ({numero}, 32720, 100, 0, 1)",
             "INSERT INTO PropostaModeloParc (NumParam_pmp, NumProp_pmp, NumParc_pmp, Valor_pmp, PorcParc_pmp, PorcJuros_pmp, Amort_pmp, BeginEnd_pmp, DataParc_pmp, DataJuros_pmp, DataReaj_pmp, DtJurosComJuros_pmp, CodTv_pmp, TipoPar_pmp, IdxReaj_pmp, TipoValor_pmp, CarenciaAtraso_pmp, CarenciaAtrasoCorrecao_pmp, CobrarJurosProRata_pmp, CobrarJurosProRataPrimeiroMes_pmp, Competencia_pmp) " &
-                $"VALUES (1, {numero}, 1, 100000, 100, 0, 1, 1, '2099-01-01', '2099-01-01', '2099-01-01', 0, 'M', 'E', 'I3272', 0, 0, 0, 0, 0, 0)",
+                $"VALUES (1, {numero}, 1, 100000, 100, 0, 1, 1, '2099-01-01', '2099-01-01', '2099-01-01', 0, 'M', 'A72', 'I3272', 0, 0, 0, 0, 0, 0)",
             "INSERT INTO PropostaLogParc (NumProp_plp, NumParam_plp, TipoPar_plp, NumParc_plp, Valor_plp, PorcJuros_plp, CodTv_plp, IdxReaj_plp, DataParc_plp, DataJuros_plp, DataReaj_plp, CobrarJurosProRata_plp, CobrarJurosProRataPrimeiroMes_plp) " &
-                $"VALUES ({numero}, 1, 'E', 1, 100000, 0, 'M', 'I3272', '2099-01-01', '2099-01-01', '2099-01-01', 0, 0)",
+                $"VALUES ({numero}, 1, 'A72', 1, 100000, 0, 'M', 'I3272', '2099-01-01', '2099-01-01', '2099-01-01', 0, 0)",
             "INSERT INTO PropostaParcela (NumProp_ppar, NumParc_ppar, Tipo_pPar, NumParcGer_ppar, Data_ppar, Valor_ppar, CodTv_ppar, CodIdx_ppar, JurosParc_ppar, AmortParc_ppar, BeginEndParc_ppar, DataParc_ppar, DataJurParc_ppar, DataIdxParc_ppar, GrupoIdx_ppar, GrupoParc_ppar, DtJurosComJuros_ppar, CobrarJurosProRata_ppar, CobrarJurosProRataPrimeiroMes_ppar) " &
-                $"VALUES ({numero}, 3, 'E', 3, '2099-01-01', 100000, 'M', 'I3272', 0, 1, 1, '2099-01-01', '2099-01-01', '2099-01-01', 0, 1, 0, 0, 0)"}
+                $"VALUES ({numero}, 3, 'A72', 3, '2099-01-01', 100000, 'M', 'I3272', 0, 1, 1, '2099-01-01', '2099-01-01', '2099-01-01', 0, 1, 0, 0, 0)"}
             api.Executar(comando)
         Next
     End Sub
@@ -52,6 +56,7 @@ Public Class AprovacaoPropostaTests
         Return JObject.Parse(api.Postar("Proposta/AprovarSolicitacaoPropostaVenda", JsonConvert.SerializeObject(corpo)))
     End Function
 
+    ''' <summary>Status, approval status (0: none) and approver of proposal numero.</summary>
     Private Function Situacao(numero As Integer) As String
         Return CStr(api.Executar($"SELECT CAST(Status_pven AS varchar) + ' ' + CAST(COALESCE(StatusAprov_pven, 0) AS varchar) + ' ' + COALESCE(UsrAprov_pven, '-') FROM PropostaVenda WHERE NumProp_pven = {numero}"))
     End Function
@@ -95,7 +100,7 @@ Public Class AprovacaoPropostaTests
     <Fact>
     Public Sub ParcelaVencidaDaPropostaEContadaSemGravar()
         PropostaAtiva(32722)
-        api.Executar("INSERT INTO PropostaParcela (NumProp_ppar, NumParc_ppar, Tipo_pPar, NumParcGer_ppar, Data_ppar, Valor_ppar, CodTv_ppar, CodIdx_ppar) VALUES (32722, 1, 'E', 1, '2024-04-01', 50000, 'M', 'I3272')")
+        api.Executar("INSERT INTO PropostaParcela (NumProp_ppar, NumParc_ppar, Tipo_pPar, NumParcGer_ppar, Data_ppar, Valor_ppar, CodTv_ppar, CodIdx_ppar) VALUES (32722, 1, 'A72', 1, '2024-04-01', 50000, 'M', 'I3272')")
 
         Dim resposta = Aprovar(Aprovacao(32722, validarParcelaRecebida:=True))
         Assert.True(resposta.Value(Of Boolean)("Sucesso"), resposta.ToString())
