@@ -1,5 +1,6 @@
 ''' <summary>
 ''' Values other than -1 are distinct powers of two and combine with Or. -1 has every bit set.
+''' A member set to another member names the same right.
 ''' </summary>
 Public Enum EnumPermissaoUAU
     SemValorAtribuido = -1
@@ -17,4 +18,8 @@ Public Enum EnumPermissaoUAU
     Conceder = 2048
     Listar = Consulta
     Confirmar = 4096
+    Leitura = Consulta
+    LeituraComEscrita = Alteracao
+    SalvarProposta = Alteracao
+    AprovarPropostas = Autorizacao_Aprovacao
 End Enum
