@@ -16,5 +16,8 @@ Public Enum EnumPermissaoUAU
     AderirRatearRenegociar = 1024
     Conceder = 2048
     Listar = Consulta
+    Acessar = Consulta
+    VERIFICAR = Consulta
+    WEscrever = Alteracao
     Confirmar = 4096
 End Enum

@@ -283,6 +283,7 @@ Partial Public Class GerControleFisicoOrcamento
     End Function
 
 
+#If False Then
     ''' <summary>
     ''' Values are explicit, so reordering members does not change their stored numbers.
     ''' </summary>
@@ -292,6 +293,7 @@ Partial Public Class GerControleFisicoOrcamento
         trimestre = 2
         orcamento = 3 'Exibe in natura apartir de uma obra da empresa fixa
     End Enum
+#End If
 
 #End Region
 
@@ -425,6 +427,7 @@ Partial Public Class GerControleFisicoOrcamento
             Throw
         End Try
     End Function
+#If False Then
     ''' <summary>
     ''' No explicit values, so pedido is 0 through integracao as 4, following declaration order.
     ''' </summary>
@@ -435,6 +438,7 @@ Partial Public Class GerControleFisicoOrcamento
         contrato
         integracao
     End Enum
+#End If
 
     ''' <summary>
     ''' msgInformativa True gives a notice that a log will be recorded. False gives a blocking

@@ -83,6 +83,7 @@ Public Enum TiposImportacao
     CTe
     NFSe
     NenhumaSelecao
+    NF = NFSe
 End Enum
 
 <ComVisible(True)> _
