@@ -17,6 +17,9 @@ Public Enum EnumPermissaoUAU
     AderirRatearRenegociar = 1024
     Conceder = 2048
     Listar = Consulta
+    Acessar = Consulta
+    VERIFICAR = Consulta
+    WEscrever = Alteracao
     Confirmar = 4096
     Leitura = Consulta
     LeituraComEscrita = Alteracao
