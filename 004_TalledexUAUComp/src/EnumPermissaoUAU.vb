@@ -22,4 +22,7 @@ Public Enum EnumPermissaoUAU
     LeituraComEscrita = Alteracao
     SalvarProposta = Alteracao
     AprovarPropostas = Autorizacao_Aprovacao
+    IncluirEditarTotalizacao = Inclusao
+    Contrato_ManterStatusAprov = Autorizacao_Aprovacao
+    cpmPlanilha = Autorizacao_Aprovacao
 End Enum

@@ -50,6 +50,7 @@ Partial Public Class GerAnexo
         Automatico = 8
         SeparadorPonto = 9
         Todos = 10
+        Vinculo = Grupo
     End Enum
 
 
@@ -79,6 +80,7 @@ Partial Public Class GerAnexo
         Alterado = Interna
         Contrato = Interna
         Processo = Interna
+        Texto = Interna
     End Enum
 
     Public Enum TipoAtualizacaoAnexo

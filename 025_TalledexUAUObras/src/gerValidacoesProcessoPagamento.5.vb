@@ -28,7 +28,7 @@ Partial Public Class GerValidacoesProcessoPagamento
             ' An empty WNAntecipProc setting means the company has no advance-notice rule.
             If configEmpresa.Length > 0 Then
                 ' Users holding FIDATAPROC skip the advance-notice check entirely.
-                If Not gerPermissoes.UsuarioPossuiPermissao(usuario, empresa, obra, "FIDATAPROC", EnumPermissaoUAU.FIDATAPROC).TemPermissao Then
+                If Not gerPermissoes.UsuarioPossuiPermissao(usuario, empresa, obra, "FIDATAPROC", EnumPermissaoUAU.Inclusao).TemPermissao Then
                     ' The ToString/Parse round trip drops the time of day, so the limit is
                     ' midnight of today plus the configured days. With a setting of 3, an
                     ' installment due two days out is rejected and one due exactly three days out
@@ -100,7 +100,7 @@ Partial Public Class GerValidacoesProcessoPagamento
             ' An empty list totals 0. The total is rounded to two decimals before it is compared
             ' against the user's payment approval limit.
             Dim totalProc As Double = ArredN((From list In parcelas Select list).Sum(Function(x) x.ValorParc_Proc), 2)
-            oRes = gerAlcada.ValidaAlcadaUsuario(empresa, obra, "", "", totalProc, usuario, GerAlcada.EnumTipoAlcada.Pagamento, 0)
+            oRes = gerAlcada.ValidaAlcadaUsuario(empresa, obra, "", "", totalProc, usuario, GerAlcada.EnumTipoAlcada.AprovacaodeProcessodePagamento, 0)
             Return oRes
         Catch ex As Exception
             Throw
