@@ -57,4 +57,36 @@ Partial Public Class GerContratos
         Return resultado
     End Function
 
+    ''' <summary>
+    ''' The planning links of the contract's items in the work (ItensContSi) with the item's service or material
+    ''' (Serv_itens, TipoServMat_Itens) and the balance of each link, Saldo: Total_ItSi less the SI value of the
+    ''' contract's processes on that item and link (ItemProcSI) and less its advances (AdContSi), as
+    ''' GerContratosCOM.RetornarSaldoItemContrato sums them per item. With somenteSaldoNegativo only the links
+    ''' whose balance went below zero.
+    ''' </summary>
+    Public Function ConsultarSaldoVinculoItensContrato(ByVal empresa As Short, ByVal obra As String, ByVal contrato As Integer, ByVal somenteSaldoNegativo As Boolean) As ItensContSi
+        Dim objItensContSi As New ItensContSi
+        Dim params As New System.Collections.Specialized.ListDictionary
+        params.Add(ItensContSi.Parameters.Empresa_ItSi, empresa)
+        params.Add(ItensContSi.Parameters.Obra_ItSi, obra)
+        params.Add(ItensContSi.Parameters.Contrato_ItSi, contrato)
+        Dim sql As String = "SELECT * FROM (SELECT ics.*, ic.Serv_itens, ic.TipoServMat_Itens, ics.Total_ItSi " &
+                            "- COALESCE((SELECT SUM(ips.Preco_itsi) FROM vwDadosProc " &
+                            "INNER JOIN Itens_Proc ip ON ip.Empresa_Item = Empresa_dproc AND ip.ObraProc_Item = Obra_dproc AND ip.NumProc_Item = NumProc_dproc " &
+                            "INNER JOIN ItemProcSI ips ON ips.Empresa_ItSi = ip.Empresa_Item AND ips.Obra_ItSi = ip.ObraProc_Item AND ips.NumProc_itsi = ip.NumProc_Item AND ips.InsumoProc_itsi = ip.CodInsProc_Item " &
+                            "WHERE Empresa_dproc = ics.Empresa_ItSi AND Contrato_dproc = ics.Contrato_ItSi AND ip.CodInsProc_Item = ic.Serv_itens AND ip.ItemContProc_Item = ic.Item_itens " &
+                            "AND ips.Obra_ItSi = ics.Obra_ItSi AND ips.Contrato_ItSi = ics.ContratoPl_ItSi AND ips.Prod_itsi = ics.Produto_ItSi AND ips.Item_ItSi = ics.ItemPl_ItSi " &
+                            "AND ips.Comp_itsi = ics.Serv_ItSi AND ips.InsumoPL_itsi = ics.Ins_ItSi), 0) " &
+                            "- COALESCE((SELECT SUM(ad.Preco_AdSi) FROM AdContSi ad WHERE ad.Empresa_AdSi = ics.Empresa_ItSi AND ad.NumContrato_AdSi = ics.Contrato_ItSi " &
+                            "AND ad.ItemCont_AdSi = ics.Item_ItSi AND ad.Obra_AdSi = ics.Obra_ItSi AND ad.Contrato_AdSi = ics.ContratoPl_ItSi AND ad.Prod_AdSi = ics.Produto_ItSi " &
+                            "AND ad.Item_AdSi = ics.ItemPl_ItSi AND ad.Comp_AdSi = ics.Serv_ItSi AND ad.InsumoPL_AdSi = ics.Ins_ItSi), 0) AS Saldo " &
+                            "FROM ItensContSi ics INNER JOIN ItensContrato ic ON ic.Empresa_itens = ics.Empresa_ItSi AND ic.Contrato_itens = ics.Contrato_ItSi AND ic.Item_itens = ics.Item_ItSi " &
+                            "WHERE ics.Empresa_ItSi = @Empresa_ItSi AND ics.Obra_ItSi = @Obra_ItSi AND ics.Contrato_ItSi = @Contrato_ItSi) Saldos"
+        If somenteSaldoNegativo Then
+            sql &= " WHERE Saldo < 0"
+        End If
+        objItensContSi.LoadFromSql(sql, params)
+        Return objItensContSi
+    End Function
+
 End Class

@@ -83,4 +83,37 @@ Public Class ContratosTests
         Dim gravados = Talledex.UAU.Comp.MetodosGerais.RetornaDataSet("SELECT Item_aec, Qtde_aec FROM AcompExecContrato WHERE Empresa_aec = 16200 AND Contrato_aec = 16200 AND Cod_aec <> 99 ORDER BY Item_aec, Qtde_aec", Nothing, CommandType.Text).Tables(0).Rows.Cast(Of DataRow)()
         Assert.Equal({"1 30", "2 20"}, gravados.Select(Function(r) $"{r("Item_aec")} {CDbl(r("Qtde_aec"))}"))
     End Sub
+    ''' <summary>
+    ''' The balance of each planning link of a contract item (ConsultarSaldoVinculoItensContrato, which the payment
+    ''' process checks of 043 and 025 filter per link): 500 linked less 120 of SI in a process of the contract and 80
+    ''' advanced leaves 300; 100 linked with 150 in processes is overdrawn by 50, and only it is listed when asked
+    ''' for the negative balances. SI of a process of another contract does not count.
+    ''' </summary>
+    <Fact>
+    Public Sub SaldoDoVinculoDescontaSiDosProcessosDoContratoEAdiantamentos()
+        _banco.Executar("INSERT INTO ItensContrato (Empresa_itens, Contrato_itens, Item_itens, Serv_itens, TipoServMat_Itens) VALUES (5707, 70, 1, 'S57', 0)")
+        _banco.Executar("INSERT INTO ItensContSi (Empresa_ItSi, Contrato_ItSi, Item_ItSi, Obra_ItSi, Ins_ItSi, Serv_ItSi, ItemPl_ItSi, Produto_ItSi, ContratoPl_ItSi, Total_ItSi) VALUES " &
+                        "(5707, 70, 1, 'O57', 'I1', 'C1', '01', 1, 1, 500), (5707, 70, 1, 'O57', 'I2', 'C1', '01', 1, 1, 100)")
+        ' Process 1 is of the contract, process 2 of another one.
+        _banco.Executar("INSERT INTO Dados_Proc (Empresa_proc, Obra_Proc, Num_Proc, Contrato_Proc) VALUES (5707, 'O57', 1, 70), (5707, 'O57', 2, 71)")
+        _banco.Executar("INSERT INTO Itens_Proc (Empresa_item, ObraProc_Item, NumProc_Item, CodInsProc_Item, ItemContProc_Item) VALUES (5707, 'O57', 1, 'S57', 1), (5707, 'O57', 2, 'S57', 1)")
+        For Each si In {(1, "I1", 120), (1, "I2", 150), (2, "I1", 90)}
+            _banco.Executar($"INSERT INTO ItemProcSI (Empresa_itsi, Obra_itsi, NumProc_itsi, InsumoProc_itsi, Item_itsi, Prod_itsi, Contrato_itsi, Comp_itsi, InsumoPL_itsi, Preco_itsi) VALUES (5707, 'O57', {si.Item1}, 'S57', '01', 1, 1, 'C1', '{si.Item2}', {si.Item3})")
+        Next
+        _banco.Executar("INSERT INTO AdContSi (Empresa_AdSi, Obra_AdSi, NumProc_AdSi, InsumoProc_AdSi, Item_AdSi, Prod_AdSi, Contrato_AdSi, Comp_AdSi, InsumoPL_AdSi, NumContrato_AdSi, ItemCont_AdSi, Preco_AdSi) VALUES (5707, 'O57', 3, 'S57', '01', 1, 1, 'C1', 'I1', 70, 1, 80)")
+        Using contratos As New Talledex.UAU.Comp.GerContratos
+            Dim saldos = Function(somenteNegativos As Boolean)
+                             Dim vinculos = contratos.ConsultarSaldoVinculoItensContrato(5707, "O57", 70, somenteNegativos)
+                             Dim lidos As New List(Of String)
+                             While Not vinculos.DefaultView.EOF
+                                 lidos.Add($"{vinculos.Ins_ItSi} {CDec(vinculos.GetColumn("Saldo")):0}")
+                                 vinculos.MoveNext()
+                             End While
+                             Return lidos.OrderBy(Function(x) x)
+                         End Function
+            Assert.Equal({"I1 300", "I2 -50"}, saldos(False))
+            Assert.Equal({"I2 -50"}, saldos(True))
+        End Using
+    End Sub
+
 End Class
