@@ -93,8 +93,8 @@ Public Class ContratoVenda
             End If
 
             ' In VetTabPesMens, column 0 holds the role as an Enum_TipoClienteVenda value, column
-            ' 1 holds a value compared with ModeloVenda.CliVenda.Titular, and column 2 holds the
-            ' role's template text. In VetTabPrdMens, column 0 holds the product, column 2 the
+            ' 1 the people's tipo_pes, compared with GerAssistenteDocumentos.TipoCliente.Titular
+            ' (0), and column 2 holds the role's template text. In VetTabPrdMens, column 0 holds the product, column 2 the
             ' value matched with CodPerson_Itv, and column 3 the template text.
             Dim VetTabPesMens(,) As String
             VetTabPesMens = oAssistenteDocumentos.RetornaVetPesMensProp(empresa, numProposta, obra, numContrato)
@@ -181,11 +181,11 @@ Public Class ContratoVenda
                 Select Case VetTabPesMens(I, 0)
 
                     Case Enum_TipoClienteVenda.ClienteTitular
-                        If VetTabPesMens(I, 1) = ModeloVenda.CliVenda.Titular Then
-                            oVendas = oAssistente.ConsultarClienteProp(proposta, Talledex.UAU.Comp.GerAssistenteDocumentos.TipoPes.Proprietario, GerAssistenteDocumentos.TipoCliente.Titular).DefaultView
+                        If VetTabPesMens(I, 1) = GerAssistenteDocumentos.TipoCliente.Titular Then
+                            oVendas = oAssistente.ConsultarClienteProp(proposta, Talledex.UAU.Comp.GerAssistenteDocumentos.TipoPes.Fisica, GerAssistenteDocumentos.TipoCliente.Titular).DefaultView
 
                         Else
-                            oVendas = oAssistente.ConsultarClienteProp(proposta, Talledex.UAU.Comp.GerAssistenteDocumentos.TipoPes.Fisica, GerAssistenteDocumentos.TipoCliente.Titular).DefaultView
+                            oVendas = oAssistente.ConsultarClienteProp(proposta, Talledex.UAU.Comp.GerAssistenteDocumentos.TipoPes.Juridica, GerAssistenteDocumentos.TipoCliente.Titular).DefaultView
 
                         End If
 
@@ -210,7 +210,7 @@ Public Class ContratoVenda
                                 Dim strTexto As String
                                 strTexto = VetTabPesMens(I, 2)
                                 Dim blnRepetirTag As Boolean
-                                If VetTabPesMens(I, 1) = ModeloVenda.CliVenda.Titular Then
+                                If VetTabPesMens(I, 1) = GerAssistenteDocumentos.TipoCliente.Titular Then
                                     ' The position is read from oPessoas, the rows returned for
                                     ' this one person, not from oVendas. On the last such row the
                                     ' block still counts as not last when any row of VetTabPesMens
@@ -229,10 +229,10 @@ Public Class ContratoVenda
                         End While
 
                     Case Enum_TipoClienteVenda.ClienteNaoTitular
-                        If VetTabPesMens(I, 1) = ModeloVenda.CliVenda.Titular Then
-                            oVendas = oAssistente.ConsultarClienteProp(proposta, Talledex.UAU.Comp.GerAssistenteDocumentos.TipoPes.Proprietario, GerAssistenteDocumentos.TipoCliente.NaoTitular).DefaultView
-                        Else
+                        If VetTabPesMens(I, 1) = GerAssistenteDocumentos.TipoCliente.Titular Then
                             oVendas = oAssistente.ConsultarClienteProp(proposta, Talledex.UAU.Comp.GerAssistenteDocumentos.TipoPes.Fisica, GerAssistenteDocumentos.TipoCliente.NaoTitular).DefaultView
+                        Else
+                            oVendas = oAssistente.ConsultarClienteProp(proposta, Talledex.UAU.Comp.GerAssistenteDocumentos.TipoPes.Juridica, GerAssistenteDocumentos.TipoCliente.NaoTitular).DefaultView
                         End If
                         While Not oVendas.EOF
                             oPessoas = oAssistente.ConsultaPessoas(oVendas.Fields("Cliente_CVen").Value, oVendas.Fields("Tipo_pes").Value, "")
@@ -242,7 +242,7 @@ Public Class ContratoVenda
                                 Dim strTexto As String
                                 strTexto = VetTabPesMens(I, 2)
                                 Dim blnRepetirTag As Boolean
-                                If VetTabPesMens(I, 1) = ModeloVenda.CliVenda.Titular Then
+                                If VetTabPesMens(I, 1) = GerAssistenteDocumentos.TipoCliente.Titular Then
                                     blnRepetirTag = IIf(oPessoas.AbsolutePosition = oPessoas.RecordCount, Not DeveRepetirTag(VetTabPesMens, Enum_TipoClienteVenda.ClienteNaoTitular), False)
                                 Else
                                     blnRepetirTag = oPessoas.AbsolutePosition = oPessoas.RecordCount
@@ -256,10 +256,10 @@ Public Class ContratoVenda
                         End While
 
                     Case Enum_TipoClienteVenda.Avalista
-                        If VetTabPesMens(I, 1) = ModeloVenda.CliVenda.Titular Then
-                            oVendas = oAssistente.ConsultarClienteProp(proposta, Talledex.UAU.Comp.GerAssistenteDocumentos.TipoPes.Proprietario, GerAssistenteDocumentos.TipoCliente.Avalista).DefaultView
-                        Else
+                        If VetTabPesMens(I, 1) = GerAssistenteDocumentos.TipoCliente.Titular Then
                             oVendas = oAssistente.ConsultarClienteProp(proposta, Talledex.UAU.Comp.GerAssistenteDocumentos.TipoPes.Fisica, GerAssistenteDocumentos.TipoCliente.Avalista).DefaultView
+                        Else
+                            oVendas = oAssistente.ConsultarClienteProp(proposta, Talledex.UAU.Comp.GerAssistenteDocumentos.TipoPes.Juridica, GerAssistenteDocumentos.TipoCliente.Avalista).DefaultView
                         End If
                         While Not oVendas.EOF
                             oPessoas = oAssistente.ConsultaPessoas(oVendas.Fields("Cliente_CVen").Value, oVendas.Fields("Tipo_pes").Value, "")
@@ -268,7 +268,7 @@ Public Class ContratoVenda
                                 Dim strTexto As String
                                 strTexto = VetTabPesMens(I, 2)
                                 Dim blnRepetirTag As Boolean
-                                If VetTabPesMens(I, 1) = ModeloVenda.CliVenda.Titular Then
+                                If VetTabPesMens(I, 1) = GerAssistenteDocumentos.TipoCliente.Titular Then
                                     blnRepetirTag = IIf(oPessoas.AbsolutePosition = oPessoas.RecordCount, Not DeveRepetirTag(VetTabPesMens, Enum_TipoClienteVenda.Avalista), False)
                                 Else
                                     blnRepetirTag = oPessoas.AbsolutePosition = oPessoas.RecordCount
@@ -300,10 +300,10 @@ Public Class ContratoVenda
                                 End If
                             End If
                         End If
-                    ' Holder spouses are always looked up with TipoPes.Proprietario, whatever
+                    ' Holder spouses are always looked up with TipoPes.Fisica, whatever
                     ' column 1 holds. Spouse names come from Nome only.
                     Case Enum_TipoClienteVenda.ConjugeTitular
-                        oVendas = oAssistente.ConsultarClienteProp(proposta, Talledex.UAU.Comp.GerAssistenteDocumentos.TipoPes.Proprietario, GerAssistenteDocumentos.TipoCliente.Titular).DefaultView
+                        oVendas = oAssistente.ConsultarClienteProp(proposta, Talledex.UAU.Comp.GerAssistenteDocumentos.TipoPes.Fisica, GerAssistenteDocumentos.TipoCliente.Titular).DefaultView
                         While Not oVendas.EOF
                             oPessoas = oAssistente.ConsultarConjuge(oVendas.Fields("Cliente_CVen").Value).DefaultView
                             If Not oPessoas.EOF Then
@@ -321,10 +321,10 @@ Public Class ContratoVenda
 
                     Case Enum_TipoClienteVenda.ConjugeNaoTitular
                         ' Non-holder spouses are filled only when column 1 equals
-                        ' ModeloVenda.CliVenda.Titular. Otherwise this role gets no data and its
-                        ' marker stays.
-                        If VetTabPesMens(I, 1) = ModeloVenda.CliVenda.Titular Then
-                            oVendas = oAssistente.ConsultarClienteProp(proposta, Talledex.UAU.Comp.GerAssistenteDocumentos.TipoPes.Proprietario, GerAssistenteDocumentos.TipoCliente.NaoTitular).DefaultView
+                        ' GerAssistenteDocumentos.TipoCliente.Titular. Otherwise this role gets no
+                        ' data and its marker stays.
+                        If VetTabPesMens(I, 1) = GerAssistenteDocumentos.TipoCliente.Titular Then
+                            oVendas = oAssistente.ConsultarClienteProp(proposta, Talledex.UAU.Comp.GerAssistenteDocumentos.TipoPes.Fisica, GerAssistenteDocumentos.TipoCliente.NaoTitular).DefaultView
                             While Not oVendas.EOF
                                 oPessoas = oAssistente.ConsultarConjuge(oVendas.Fields("Cliente_CVen").Value).DefaultView
                                 If Not oPessoas.EOF Then
@@ -346,10 +346,10 @@ Public Class ContratoVenda
                         ' product in column 0 and the code in column 2. With two products, the
                         ' owners of both are appended one after the other.
                         For III = 0 To VetTabPrdMens.GetUpperBound(0)
-                            If VetTabPesMens(I, 1) = ModeloVenda.CliVenda.Titular Then
-                                oVendas = oAssistente.ConsultarClienteProprietarioProp(empresa, proposta, VetTabPrdMens(III, 0), VetTabPrdMens(III, 2), GerAssistenteDocumentos.TipoPes.Proprietario).DefaultView
-                            Else
+                            If VetTabPesMens(I, 1) = GerAssistenteDocumentos.TipoCliente.Titular Then
                                 oVendas = oAssistente.ConsultarClienteProprietarioProp(empresa, proposta, VetTabPrdMens(III, 0), VetTabPrdMens(III, 2), GerAssistenteDocumentos.TipoPes.Fisica).DefaultView
+                            Else
+                                oVendas = oAssistente.ConsultarClienteProprietarioProp(empresa, proposta, VetTabPrdMens(III, 0), VetTabPrdMens(III, 2), GerAssistenteDocumentos.TipoPes.Juridica).DefaultView
                             End If
                             While Not oVendas.EOF
                                 Dim sTexto As String
@@ -363,7 +363,7 @@ Public Class ContratoVenda
                                     Dim strTexto As String
                                     strTexto = VetTabPesMens(I, 2)
                                     Dim blnRepetirTag As Boolean
-                                    If VetTabPesMens(I, 1) = ModeloVenda.CliVenda.Titular Then
+                                    If VetTabPesMens(I, 1) = GerAssistenteDocumentos.TipoCliente.Titular Then
                                         blnRepetirTag = IIf(oPessoas.AbsolutePosition = oPessoas.RecordCount, Not DeveRepetirTag(VetTabPesMens, Enum_TipoClienteVenda.Proprietario), False)
                                     Else
                                         blnRepetirTag = oPessoas.AbsolutePosition = oPessoas.RecordCount
@@ -379,10 +379,10 @@ Public Class ContratoVenda
                     Case Enum_TipoClienteVenda.Depositario
                         Dim III As Integer
                         For III = 0 To VetTabPrdMens.GetUpperBound(0)
-                            If VetTabPesMens(I, 1) = ModeloVenda.CliVenda.Titular Then
-                                oVendas = oAssistente.ConsultarClienteDepositarioProp(empresa, proposta, VetTabPrdMens(III, 0), VetTabPrdMens(III, 2), GerAssistenteDocumentos.TipoPes.Proprietario).DefaultView
-                            Else
+                            If VetTabPesMens(I, 1) = GerAssistenteDocumentos.TipoCliente.Titular Then
                                 oVendas = oAssistente.ConsultarClienteDepositarioProp(empresa, proposta, VetTabPrdMens(III, 0), VetTabPrdMens(III, 2), GerAssistenteDocumentos.TipoPes.Fisica).DefaultView
+                            Else
+                                oVendas = oAssistente.ConsultarClienteDepositarioProp(empresa, proposta, VetTabPrdMens(III, 0), VetTabPrdMens(III, 2), GerAssistenteDocumentos.TipoPes.Juridica).DefaultView
                             End If
                             While Not oVendas.EOF
                                 Dim sTexto As String
@@ -398,7 +398,7 @@ Public Class ContratoVenda
                                     Dim strTexto As String
                                     strTexto = VetTabPesMens(I, 2)
                                     Dim blnRepetirTag As Boolean
-                                    If VetTabPesMens(I, 1) = ModeloVenda.CliVenda.Titular Then
+                                    If VetTabPesMens(I, 1) = GerAssistenteDocumentos.TipoCliente.Titular Then
                                         blnRepetirTag = IIf(oPessoas.AbsolutePosition = oPessoas.RecordCount, Not DeveRepetirTag(VetTabPesMens, Enum_TipoClienteVenda.Depositario), False)
                                     Else
                                         blnRepetirTag = oPessoas.AbsolutePosition = oPessoas.RecordCount
@@ -415,7 +415,7 @@ Public Class ContratoVenda
                         Dim III As Integer
 
                         For III = 0 To VetTabPrdMens.GetUpperBound(0)
-                            oVendas = oAssistente.ConsultarClienteProprietarioProp(empresa, proposta, VetTabPrdMens(III, 0), VetTabPrdMens(III, 2), GerAssistenteDocumentos.TipoPes.Proprietario).DefaultView
+                            oVendas = oAssistente.ConsultarClienteProprietarioProp(empresa, proposta, VetTabPrdMens(III, 0), VetTabPrdMens(III, 2), GerAssistenteDocumentos.TipoPes.Fisica).DefaultView
                             While Not oVendas.EOF
                                 oPessoas = oAssistente.ConsultarConjuge(oVendas.Fields("Cliente_Ven").Value).DefaultView
                                 If Not oPessoas.EOF Then
@@ -438,7 +438,7 @@ Public Class ContratoVenda
                         Dim III As Integer
                         For III = 0 To VetTabPrdMens.GetUpperBound(0)
 
-                            oVendas = oAssistente.ConsultarClienteDepositarioProp(empresa, proposta, VetTabPrdMens(III, 0), VetTabPrdMens(III, 2), GerAssistenteDocumentos.TipoPes.Proprietario).DefaultView
+                            oVendas = oAssistente.ConsultarClienteDepositarioProp(empresa, proposta, VetTabPrdMens(III, 0), VetTabPrdMens(III, 2), GerAssistenteDocumentos.TipoPes.Fisica).DefaultView
                             While Not oVendas.EOF
 
                                 oPessoas = oAssistente.ConsultarConjuge(oVendas.Fields("Cliente_Ven").Value).DefaultView
@@ -458,9 +458,9 @@ Public Class ContratoVenda
 
                     Case Enum_TipoClienteVenda.ConjugeAvalista
                         ' As with non-holder spouses, nothing is filled unless column 1 equals
-                        ' ModeloVenda.CliVenda.Titular.
-                        If VetTabPesMens(I, 1) = ModeloVenda.CliVenda.Titular Then
-                            oVendas = oAssistente.ConsultarClienteProp(proposta, Talledex.UAU.Comp.GerAssistenteDocumentos.TipoPes.Proprietario, GerAssistenteDocumentos.TipoCliente.Avalista).DefaultView
+                        ' GerAssistenteDocumentos.TipoCliente.Titular.
+                        If VetTabPesMens(I, 1) = GerAssistenteDocumentos.TipoCliente.Titular Then
+                            oVendas = oAssistente.ConsultarClienteProp(proposta, Talledex.UAU.Comp.GerAssistenteDocumentos.TipoPes.Fisica, GerAssistenteDocumentos.TipoCliente.Avalista).DefaultView
                             While Not oVendas.EOF
                                 oPessoas = oAssistente.ConsultarConjuge(oVendas.Fields("Cliente_Ven").Value).DefaultView
                                 If Not oPessoas.EOF Then

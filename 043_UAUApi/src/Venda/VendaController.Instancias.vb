@@ -10,6 +10,13 @@ Partial Public Class VendaController
     End Function
 
     ''' <summary>
+    ''' Sales contract filler for the authenticated user.
+    ''' </summary>
+    Friend Function CriarInstanciaContratoVenda() As UAU.VendasProxy.ContratoVenda
+        Return New UAU.VendasProxy.ContratoVenda(New UAU.VendasProxy.AmbienteDllVendas(AutenticadorHandler.UsuarioAutenticado.ToUpper, True))
+    End Function
+
+    ''' <summary>
     ''' Joins the message of the exception and of each inner exception, one per line.
     ''' </summary>
     Private Function MontarMensagemExceptionValidacaoUAU(ByVal eUau As Exception) As String
