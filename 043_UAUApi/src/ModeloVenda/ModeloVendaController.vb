@@ -563,11 +563,11 @@ Namespace ModeloVenda
 					valoresTabela("DtParc_pp") = linhaTabela.dataParcela
 					valoresTabela("DtReaj_pp") = linhaTabela.dataReajuste
 					valoresTabela("DtJuros_pp") = linhaTabela.dataJuros
-					If Not IsNothing(valoresTabela("DataSegJuros_pp")) AndAlso Not IsDBNull(valoresTabela("DataSegJuros_pp")) Then
+					If Not IsNothing(linhaTabela.dataSegundoJuros) Then
 						valoresTabela("DataSegJuros_pp") = linhaTabela.dataSegundoJuros
 					End If
 					valoresTabela("Juros_pp") = linhaTabela.juros
-					If Not IsNothing(valoresTabela("PorcSegJuros_pp")) AndAlso Not IsDBNull(valoresTabela("PorcSegJuros_pp")) Then
+					If Not IsNothing(linhaTabela.percentualSegundoJuros) Then
 						valoresTabela("PorcSegJuros_pp") = linhaTabela.percentualSegundoJuros
 					End If
 					valoresTabela("Tipo_pp") = linhaTabela.tipoParcela
@@ -612,7 +612,7 @@ Namespace ModeloVenda
 				MensagemDeValidacao = GerModVenda.ValidarDadosGerarParcelas(request.codigoEmpresa, request.codigoObra, TabelaParametrosProposta, True)
 				If MensagemDeValidacao = "" Then
 					'Consultar tipos de vencimentos
-					Tipovenc = gertpvenc.ConsultarTipoVencimentoAtivoPorStatus(enumStatusTipoVenc.Aprovado)
+					Tipovenc = gertpvenc.ConsultarTipoVencimentoAtivoPorStatus(enumStatusTipoVenc.Ativo)
 
 					'Buscar configuração de feriado
 					Dim status = GerModVenda.RetornarConfiguracaoFeriado(request.codigoEmpresa, request.codigoObra)
@@ -853,7 +853,7 @@ Namespace ModeloVenda
 				Dim GerModeloVenda As New GerModeloVenda
 				Dim rsAux As New RecordsetClass
 				Dim result = MetodosGerais.RetornaDataSet(GerModeloVenda.ConsultarModeloVenda(request.obra, request.empresa, request.nummodelo_venda, request.eat_inat, request.campos_retornados, adicionaDadosDeAluguel, chavePrimaria, request.tipo,
-																 EnumStatusPendenteAprovadoFiltro.TODOS), "ModeloVenda")
+																 EnumStatusPendenteAprovadoFiltro.Ambos), "ModeloVenda")
 				Return RetornaDataSetJson(result)
 			Catch ex As Exception
 				Return ResponseHandler.ServerError(ex, "")
@@ -1209,8 +1209,8 @@ Namespace ModeloVenda
 
 				For Each parcelaPropostaRequest In parcelasGeradas
 					itemParcela = New Models.Venda.RenegociarVenda.ParcelaRenegociacaoRequest
-					itemParcela.NumParc_pg = parcelaPropostaRequest.chaveParcelaGerada
-					itemParcela.NumParcGer_pg = parcelaPropostaRequest.numeroParcela
+					itemParcela.NumParc_pg = parcelaPropostaRequest.numeroParcela
+					itemParcela.NumParcGer_pg = parcelaPropostaRequest.chaveParcelaGerada
 					itemParcela.Data_pg = parcelaPropostaRequest.dataVencimento
 					itemParcela.Valor_pg = parcelaPropostaRequest.valorParcela
 					itemParcela.Tipo_pg = parcelaPropostaRequest.tipoParcela

@@ -131,7 +131,7 @@ Namespace Proposta
 
                 'validação para gerar parcelas
                 Dim oGerModeloVenda As New GerModeloVenda
-                Dim oGerVenda As New Talledex.UAU.Comp.GerVenda
+                Dim oGerVenda As New Talledex.UAU.Vendas.Gerenciadores.GerVenda
                 Dim ListaPropostaParamModeloVenda As New List(Of PropostaParamModeloVenda)
                 ListaPropostaParamModeloVenda = Utilitarios.ConvertListModelOrInfo(Of PropostaParamModeloVenda, propostaParametroParcelas)(request.propostaParamParcelas, Nothing)
 
