@@ -70,7 +70,9 @@ Namespace Gerenciadores
         ''' The instalments of a proposal's parameters, by GerarParcelas's rules: each parameter with
         ''' instalments and a total is a group (numbered by its place in the list), its instalments of
         ''' the total divided among them to the cent, keyed (chaveParcelaGerada) from 1 across the
-        ''' proposal; due-date types active, holidays and payment methods of the work.
+        ''' proposal; due-date types active, holidays and payment methods of the work. Its parameters carry
+        ''' none of the sale model's columns, so utilizaModeloVenda adds nothing; tipoVenda is not read
+        ''' (by GerarParcelas neither: no file says what the sale type changes in the schedule).
         ''' </summary>
         Public Function GerarParcelasProposta(parametros As List(Of PropostaParamModeloVenda), empresa As Integer, obra As String, tipoVenda As Byte, utilizaModeloVenda As Boolean) As List(Of PropostaParcelasGeradas)
             Dim parcelas As New List(Of PropostaParcelasGeradas)
