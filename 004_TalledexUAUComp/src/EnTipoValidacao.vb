@@ -9,4 +9,5 @@ Public Enum EnTipoValidacao
     None
     RenegotiateContract
     IncluirOuAtualizarParcelasContaTributo
+    Manutencao = Tudo
 End Enum

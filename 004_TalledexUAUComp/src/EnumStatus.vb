@@ -5,4 +5,5 @@ Public Enum EnumStatus
     Ativos = 0
     Inativos = 1
     Ambos = 2
+    Todos = Ambos
 End Enum

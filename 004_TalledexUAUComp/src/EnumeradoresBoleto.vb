@@ -175,6 +175,7 @@ Public Class EnumeradoresBoleto
         ProUAU = 3
         GeracaoRemessaCobranca = 4
         GerBoleto = 5
+        ConsultaParcelasDaVenda = 6
     End Enum
 
     Public Enum AcaoValorAcrescimo

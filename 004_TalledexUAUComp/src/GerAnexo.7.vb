@@ -129,6 +129,8 @@ Partial Public Class GerAnexo
 
         BloqueiaPagamentoComissao = 14
 
+        GeraçãoBoleto = BloqueiaCobraBoleto
+
     End Enum
 
     Public Enum EnumStatusOcorrenciaVinculo

@@ -7,6 +7,7 @@ Public Class MensagemOrigemExclusaoBoleto
     Private Const ProUAU As String = "ProUAU"
     Private Const GeracaoRemessaCobranca As String = "Geração de Remessa de Cobrança"
     Private Const GerBoleto As String = "GerBoleto"
+    Private Const ConsultaParcelasDaVenda As String = "Consulta de Parcelas da Venda"
 
     ''' <summary>
     ''' Método que retorna a constante da origem em MensagemOrigemExclusaoBoleto referente ao enumerador EnumOrigemExclusaoBoleto.

@@ -30,7 +30,7 @@ Partial Public Class VendaController
     Public Function ConsultarUnidadesCompradasUsrLogado() As System.Web.Http.IHttpActionResult
         Dim venda As New GerVenda
         Dim pessoas As New GerPessoas
-        Dim _unidadesCompradas As New UAU.DAL.UAUrecordset
+        Dim _unidadesCompradas As New Talledex.UAU.DAL.UAUrecordset
 
         Dim userLogin As String
 
@@ -71,7 +71,7 @@ Partial Public Class VendaController
     Public Function ConsultarUnidadesCompradasPorCPF(dados As Models.Venda.ConsultarUnidadesCompradasPorCPFRequest) As System.Web.Http.IHttpActionResult
         Dim venda As New GerVenda
         Dim pessoas As New GerPessoas
-        Dim _unidadesCompradas As New UAU.DAL.UAUrecordset
+        Dim _unidadesCompradas As New Talledex.UAU.DAL.UAUrecordset
 
         Try
             Dim _pessoa As Talledex.UAU.Repositorio.Pessoas
@@ -101,7 +101,7 @@ Partial Public Class VendaController
     <SwaggerResponse(HttpStatusCode.InternalServerError, "Ocorreu um erro ao processar sua requisição.", GetType(ResponseHandler))>
     Public Function ConsultarParcelasDaVenda(ByVal request As Models.Venda.ConsultarParcelasDaVendaRequest) As System.Web.Http.IHttpActionResult
         Try
-            Dim gerVendas As New UAU.Vendas.Gerenciadores.GerVenda
+            Dim gerVendas As New Talledex.UAU.Vendas.Gerenciadores.GerVenda
             Dim gerVendaComp As New Talledex.UAU.Comp.GerVenda
             Dim gerBoleto As New Talledex.UAU.Comp.Boletos.GerBoleto
             Dim configs As New Talledex.UAU.Comp.GerConfiguracoesUAU
