@@ -1,4 +1,5 @@
 Namespace Venda
+<System.Web.Http.RoutePrefix("api/v{version:apiVersion}/Venda")>
 Partial Public Class VendaController
 
     ''' <summary>
