@@ -173,8 +173,8 @@ Public Class ObrasTests
     End Sub
 
     ''' <summary>
-    ''' 025 Orcamento.AlterarServicoOrcamento (Orcamento/AlterarServicoOrcamento, for the signed-in user, which the API's tests can't
-    ''' give): a new quantity with a start date past the stored end date is refused with its reason and the quantity stays.
+    ''' 025 Orcamento.AlterarServicoOrcamento (Orcamento/AlterarServicoOrcamento, for the signed-in user): a new
+    ''' quantity with a start date past the stored end date is refused with its reason and the quantity stays.
     ''' </summary>
     <Fact>
     Public Sub ServicoDoOrcamentoComDataInicialAposAFinalNaoTemAQuantidadeAlterada()
@@ -196,7 +196,7 @@ Public Class ObrasTests
 
     ''' <summary>
     ''' 025 Orcamento.AlterarServicoOrcamento by the service's external integration code (Orcamento/AlterarServicoOrcamento, for
-    ''' the signed-in user, which the API's tests can't give): a service whose code is written in small letters ("ext-24510")
+    ''' the signed-in user): a service whose code is written in small letters ("ext-24510")
     ''' is found by that code and gets the new quantity.
     ''' </summary>
     <Fact>

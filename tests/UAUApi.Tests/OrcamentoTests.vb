@@ -246,18 +246,20 @@ Public Class OrcamentoTests
     End Sub
 
     ''' <summary>
-    ''' Altering a budget service takes the signed-in user, who passes the route's check for one; the change then stops on
-    ''' the stand-in (no current record) and the quantity stays.
+    ''' A budget service altered by the signed-in user gets the new quantity; the service's structures, with no follow-up on
+    ''' them, are dropped with the old quantity.
     ''' </summary>
     <Fact>
-    Public Sub AlterarServicoComUsuarioLogadoPassaDaChecagemDoUsuario()
+    Public Sub ServicoDoOrcamentoAlteradoGuardaAQuantidadeESoltaAsEstruturas()
         api.Permitir("OBORCOBR")
+        api.Executar("INSERT INTO Obras (Empresa_obr, Cod_obr, Descr_obr, Status_obr) VALUES (22820, 'O2282', 'Torre', 0)")
         api.Executar("INSERT INTO Planilha (Empresa_pla, Obra_pla, NumOrca_pla, Serv_pla, Item_pla, Qdade_pla) VALUES (22820, 'O2282', 1, 'S1', '01', 7)")
+        api.Executar("INSERT INTO EstruturaOrca (Empresa_eo, Obra_eo, NumOrca_eo, Item_eo, Serv_eo, Sequencia_eo, Qtde_eo) VALUES (22820, 'O2282', 1, '01', 'S1', '1', 7)")
 
-        Dim resposta = api.Cliente.PostAsync("api/v1/Orcamento/AlterarServicoOrcamento", New StringContent(
-            "{""empresa"":22820,""obra"":""O2282"",""numOrcamento"":1,""item"":""01"",""servico"":""S1"",""usuario"":""API"",""quantidade"":9}", Text.Encoding.UTF8, "application/json")).Result
-        Assert.DoesNotContain("O usuário deve ser informado.", resposta.Content.ReadAsStringAsync().Result)
-        Assert.Equal(7, CInt(api.Executar("SELECT Qdade_pla FROM Planilha WHERE Empresa_pla = 22820")))
+        api.Postar("Orcamento/AlterarServicoOrcamento", "{""empresa"":22820,""obra"":""O2282"",""numOrcamento"":1,""item"":""01"",""servico"":""S1"",""usuario"":""API"",""quantidade"":9}")
+
+        Assert.Equal(9, CInt(api.Executar("SELECT Qdade_pla FROM Planilha WHERE Empresa_pla = 22820")))
+        Assert.Equal(0, CInt(api.Executar("SELECT COUNT(*) FROM EstruturaOrca WHERE Empresa_eo = 22820")))
     End Sub
 
     ''' <summary>
