@@ -142,8 +142,8 @@ namespace SqlServerStandIn
             c.CreateFunction("MONTH", (object d) => Part(d, t => t.Month));
             c.CreateFunction("DAY", (object d) => Part(d, t => t.Day));
             c.CreateFunction("TSQL_DATEPART", (string part, object d) => Part(d, t => DatePart(part, t)));
-            c.CreateFunction("TSQL_DATEADD", (string part, long? n, object d) => n == null || ParseDate(d) == null ? null : FormatDate(DateAdd(part, n.Value, ParseDate(d).Value)));
-            c.CreateFunction("TSQL_DATEDIFF", (string part, object a, object b) => ParseDate(a) == null || ParseDate(b) == null ? (long?)null : DateDiff(part, ParseDate(a).Value, ParseDate(b).Value));
+            c.CreateFunction("TSQL_DATEADD", (string part, long? n, object d) => n != null && ParseDate(d) is DateTime t ? FormatDate(DateAdd(part, n.Value, t)) : null);
+            c.CreateFunction("TSQL_DATEDIFF", (string part, object a, object b) => ParseDate(a) is DateTime x && ParseDate(b) is DateTime y ? DateDiff(part, x, y) : (long?)null);
             c.CreateFunction("QUOTENAME", (object s) => s == null || s is DBNull ? null : "[" + ToText(s).Replace("]", "]]") + "]");
             c.CreateFunction("OBJECT_ID", (object name) => ObjectId(c, name));
             c.CreateFunction("OBJECT_ID", (object name, object type) => ObjectId(c, name));
