@@ -171,7 +171,7 @@ Namespace AcompanhamentoContratoVenda
                         If Talledex.UAU.Comp.MetodosGerais.Dbl(produtoacomp.QtdAMedir) > 0 Then
                             'grava as informações do acompanhamento
                             If Not jaGravouProduto Then 'insere o acompanhamento apenas 1 vez!
-                                Dim sSQL As String = objGerAcompContratoVenda.InsereAcompContratoVenda(request.Empresa, objObra, request.NumContrato, request.NumAcompanhamento, CStr(request.PeriodoInicio), If(request.PeriodoFim Is Nothing, "Null", Talledex.UAU.Comp.MetodosGerais.FormatarDataBD(request.PeriodoFim, False)), usuarioAutenticado, request.ObservacaoParaEntrega, If(request.Responsavel Is Nothing, "Null", request.Responsavel), request.Status, If(request.Motorista Is Nothing, "Null", request.Motorista), Trim(request.CaminhaoPlaca), Trim(request.UFPlaca), request.Obra, If(request.LocalPrestacaoServico Is Nothing, "Null", request.LocalPrestacaoServico))
+                                Dim sSQL As String = objGerAcompContratoVenda.InsereAcompContratoVenda(request.Empresa, objObra, request.NumContrato, request.NumAcompanhamento, Talledex.UAU.Comp.MetodosGerais.FormatarDataBD(request.PeriodoInicio, False), If(request.PeriodoFim Is Nothing, "Null", Talledex.UAU.Comp.MetodosGerais.FormatarDataBD(request.PeriodoFim, False)), usuarioAutenticado, request.ObservacaoParaEntrega, If(request.Responsavel Is Nothing, "Null", request.Responsavel), request.Status, If(request.Motorista Is Nothing, "Null", request.Motorista), Trim(request.CaminhaoPlaca), Trim(request.UFPlaca), request.Obra, If(request.LocalPrestacaoServico Is Nothing, "Null", request.LocalPrestacaoServico))
                                 vOperacoesVendas.ExecuteSql(sSQL)
                             End If
                             Dim sSQL1 = objGerAcompContratoVenda.InsereAcompProdContrato(request.Empresa, objObra, request.NumContrato, produtoacomp.NumeroProduto, request.NumAcompanhamento, "Null", produtoacomp.QtdAMedir, "0")
@@ -227,7 +227,8 @@ Namespace AcompanhamentoContratoVenda
                         Else
                             'Se não foi gravado e se veio com o valor no request.NumAcompanhamento , faz insert
                             If Comp.MetodosGerais.Dbl(request.NumAcompanhamento) <> 0 And Comp.MetodosGerais.Dbl(produtoacomp.QtdAMedir) > 0 Then
-                                Dim sSQL As String = objGerAcompContratoVenda.InsereAcompProdContrato(request.Empresa, objObra, request.NumContrato, produtoacomp.NumeroProduto, request.NumAcompanhamento, "Null", produtoacomp.QtdAMedir, "")
+                                Dim sSQL As String = objGerAcompContratoVenda.InsereAcompProdContrato(request.Empresa, objObra, request.NumContrato, produtoacomp.NumeroProduto, request.NumAcompanhamento, "Null", produtoacomp.QtdAMedir, "0")
+                                vOperacoesVendas.ExecuteSql(sSQL)
                             End If
                         End If
 
