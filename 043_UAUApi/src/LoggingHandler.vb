@@ -176,7 +176,7 @@ Public Class LoggingHandler
 
         Private Sub Enviar(log As List(Of Object))
             Dim atualizadorDadosUauLink As New wsAtualizadorDadosUauLink
-            atualizadorDadosUauLink.Url = "http://logs.example/Webservices/wsAtualizadorDadosUauLink.asmx"
+            atualizadorDadosUauLink.Url = If(System.Configuration.ConfigurationManager.AppSettings("UrlWebServicesSite"), "http://logs.example/Webservices/") & "wsAtualizadorDadosUauLink.asmx"
 
             Dim comp As New Talledex.UAU.Comp.Compactador
             Dim logValue = comp.CompactarObject(log)

@@ -19,6 +19,8 @@ Public Class ApiFixture
     Public ReadOnly Property Cliente As HttpClient
     Public ReadOnly Property Site As String
     Public ReadOnly Property ConexaoBanco As String
+    ''' <summary>The port the site's settings name for the support site's web service (its stand-in is started by the tests that reach it).</summary>
+    Public ReadOnly Property PortaSite As Integer = PortaLivre()
 
     Public Sub New()
         Me.New(False)
@@ -45,6 +47,7 @@ Public Class ApiFixture
         File.WriteAllText(Path.Combine(Site, "Web.config"),
             File.ReadAllText(Path.Combine(publicado, "Web.config")).Replace("127.0.0.1,1433", $"127.0.0.1,{portaBanco}") _
             .Replace("<appSettings>", $"<appSettings>{Environment.NewLine}    <add key=""UsuarioDosTestes"" value=""{Usuario}"" />"))
+        File.WriteAllText(Path.Combine(Site, "Web.config"), File.ReadAllText(Path.Combine(Site, "Web.config")).Replace("127.0.0.1:9001/", $"127.0.0.1:{PortaSite}/"))
         If comOsChecks Then
             File.Copy(Path.Combine(publicado, "Global.asax"), Path.Combine(Site, "Global.asax"))
             Process.Start("ln", $"-s ""{Path.Combine(publicado, "bin")}"" ""{Path.Combine(Site, "bin")}""").WaitForExit()
@@ -124,7 +127,7 @@ Public Class ApiFixture
     ''' With a temporary folder, the program keeps its temporary files there (the web host's shadow copy of the site's bin
     ''' is some 125 MB a run), so they go when the folder is deleted.
     ''' </summary>
-    Private Shared Function Iniciar(programa As String, argumentos As String, Optional temporaria As String = Nothing) As Process
+    Friend Shared Function Iniciar(programa As String, argumentos As String, Optional temporaria As String = Nothing) As Process
         Dim info As New ProcessStartInfo("mono", $"""{programa}"" {argumentos}") With {
             .UseShellExecute = False, .RedirectStandardOutput = True, .RedirectStandardError = True}
         If temporaria IsNot Nothing Then info.EnvironmentVariables("TMPDIR") = temporaria
@@ -134,7 +137,7 @@ Public Class ApiFixture
         Return processo
     End Function
 
-    Private Shared Sub Aguardar(porta As Integer, nome As String)
+    Friend Shared Sub Aguardar(porta As Integer, nome As String)
         Dim limite = DateTime.Now.AddSeconds(60)
         Do
             Try

@@ -2,10 +2,21 @@ Imports Newtonsoft.Json.Linq
 
 <Collection("Api")>
 Public Class AtualizacaoAutomaticaTests
+    Implements IDisposable
     Private ReadOnly api As ApiFixture
+    Private ReadOnly site As Process
 
+    ''' <summary>Each test starts the support site's stand-in on the port the site's settings name, with no users.</summary>
     Public Sub New(api As ApiFixture)
         Me.api = api
+        site = ApiFixture.Iniciar(IO.Path.Combine(IO.Path.GetDirectoryName(GetType(ApiFixture).Assembly.Location), "..", "..", "..", "..",
+            "stubs", "SupportSite", "bin", "Release", "SupportSite.exe"), $"--port {api.PortaSite}")
+        ApiFixture.Aguardar(api.PortaSite, "the support site stand-in")
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        site.Kill()
+        site.WaitForExit(10000)
     End Sub
 
     ''' <summary>
@@ -26,20 +37,30 @@ Public Class AtualizacaoAutomaticaTests
         Assert.DoesNotContain("Casa2024", link)
     End Sub
 
-    ''' <summary>With the support site out of reach, its services are answered as not available.</summary>
+    ''' <summary>The support site's stand-in answers that its services are available.</summary>
     <Fact>
-    Public Sub ServicosDoSiteForaDeAlcanceNaoDisponiveis()
-        Assert.Equal("false", api.Postar("AtualizacaoAutomatica/VerificaDisponibilidadeServicosSites", "{}"))
+    Public Sub ServicosDoSiteDisponiveis()
+        Assert.Equal("true", api.Postar("AtualizacaoAutomatica/VerificaDisponibilidadeServicosSites", "{}"))
     End Sub
 
-    ''' <summary>With the support site out of reach, tying a user to a site login fails and leaves the user as it was.</summary>
+    ''' <summary>A new site user made for a user of the system ties them: the site login, the e-mail and the ciphered password are kept.</summary>
     <Fact>
-    Public Sub VinculoComOSiteForaDeAlcanceNaoEGravado()
+    Public Sub NovoUsuarioDoSiteFicaVinculado()
         api.Executar("INSERT INTO Usuarios (Login_usr, Nome_usr, Status_usr, Email_usr) VALUES ('U20111', 'Beto 20111', 0, 'beto20111@exemplo.com.br')")
 
-        Dim resposta = api.Cliente.PostAsync("api/v1/AtualizacaoAutomatica/GravarDadosDoUsuarioSiteUau", New StringContent("{""email_usuario"":""novo20111@exemplo.com.br""," &
-            """login_site"":""site20111"",""senha_site"":""Casa2024"",""login"":""U20111"",""num_empresa"":1,""novo_usuario"":true}", Text.Encoding.UTF8, "application/json")).Result
-        Assert.Equal(Net.HttpStatusCode.InternalServerError, resposta.StatusCode)
-        Assert.Equal("beto20111@exemplo.com.br", api.Executar("SELECT Email_usr FROM Usuarios WHERE Login_usr = 'U20111' AND LoginSiteuau_usr IS NULL"))
+        Assert.Contains("sucesso", api.Postar("AtualizacaoAutomatica/GravarDadosDoUsuarioSiteUau", "{""email_usuario"":""novo20111@exemplo.com.br""," &
+            """login_site"":""site20111"",""senha_site"":""Casa2024"",""login"":""U20111"",""num_empresa"":1,""novo_usuario"":true}"))
+        Assert.Equal("novo20111@exemplo.com.br", api.Executar("SELECT Email_usr FROM Usuarios WHERE Login_usr = 'U20111' AND LoginSiteuau_usr = 'site20111' AND SenhaSiteuau_usr <> 'Casa2024'"))
+    End Sub
+
+    ''' <summary>An e-mail the site already holds for one site user is a duplicate for any other.</summary>
+    <Fact>
+    Public Sub EmailDeOutroUsuarioDoSiteEDuplicado()
+        api.Executar("INSERT INTO Usuarios (Login_usr, Nome_usr, Status_usr) VALUES ('U20112', 'Caio 20112', 0)")
+        api.Postar("AtualizacaoAutomatica/GravarDadosDoUsuarioSiteUau", "{""email_usuario"":""caio20112@exemplo.com.br""," &
+            """login_site"":""site20112"",""senha_site"":""Casa2024"",""login"":""U20112"",""num_empresa"":1,""novo_usuario"":true}")
+
+        Assert.Equal("true", api.Postar("AtualizacaoAutomatica/VerificaEmailDuplicado", "{""login"":""outro20112"",""email"":""CAIO20112@exemplo.com.br""}"))
+        Assert.Equal("false", api.Postar("AtualizacaoAutomatica/VerificaEmailDuplicado", "{""login"":""site20112"",""email"":""caio20112@exemplo.com.br""}"))
     End Sub
 End Class

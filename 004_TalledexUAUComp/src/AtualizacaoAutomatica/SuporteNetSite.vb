@@ -3,7 +3,7 @@ Imports Talledex.UAU.Comp.SuporteNetSITE_AtuAutomatica
 Namespace AtualizacaoAutomatica
 
     Public Class SuporteNetSite
-        Const UrlWebServiceSite As String = "http://updates.example/WebServices/"
+        Shared ReadOnly UrlWebServiceSite As String = If(System.Configuration.ConfigurationManager.AppSettings("UrlWebServicesSite"), "http://updates.example/WebServices/")
 
         Public Const UrlWebSite As String = "http://updates.example"
 
