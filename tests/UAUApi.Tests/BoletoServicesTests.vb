@@ -401,6 +401,39 @@ Public Class BoletoServicesTests
     End Sub
 
     ''' <summary>
+    ''' A booklet of a digital intermediary's slips is the intermediary's own: their unique ids go to it under the billing
+    ''' standard's credential, and the PDF it links to, of those slips, comes back.
+    ''' </summary>
+    <Fact>
+    Public Sub CarneDeIntermediarioDigitalVemDoIntermediario()
+        Dim intermediario = ApiFixture.IniciarStandIn("PJBank", "PJBankStandIn.exe", api.PortaPJBank)
+        Try
+            api.Executar("INSERT INTO Empresas (Codigo_emp, Desc_emp, CGC_emp, TipoInsc_emp) VALUES (32100, 'Carne 32100', '32100000000100', 1)")
+            api.Executar("INSERT INTO Pessoas (Cod_pes, Nome_pes, Tipo_pes, Cpf_pes) VALUES (32100, 'Eva', 0, '32100000001')")
+            api.Executar("INSERT INTO Bancos (Numero_banco, Nome_banco) VALUES (32100, 'Banco 32100')")
+            api.Executar("INSERT INTO IntermediarioDigitalCob (Empresa_pcb, Num_pcb, NumIntermediario_idc) VALUES (32100, 7, 1)")
+            api.Executar("INSERT INTO IntermediarioDigitalCobCredenciamento (Id_idc, Chave_idcc, Valor_idcc) SELECT Id_idc, 'chave', 'k32100' FROM IntermediarioDigitalCob WHERE Empresa_pcb = 32100")
+            api.Executar("INSERT INTO IntermediarioDigitalCobCredenciamento (Id_idc, Chave_idcc, Valor_idcc) SELECT Id_idc, 'credencial', 'c32100' FROM IntermediarioDigitalCob WHERE Empresa_pcb = 32100")
+            For Each boleto In {32100, 32101}
+                api.Executar("INSERT INTO Boleto (SeuNum_Bol, Banco_Bol, ClienteVen_Bol, Empresa_bol, Ididc_bol, NumPcb_bol, IdUnicoCancelamento_bol, DataGera_bol, DataEmis_Bol, DataVenc_bol, ValDoc_Bol, NossoNum_Bol) " &
+                             $"VALUES ({boleto}, 32100, 32100, 32100, 1, 7, {boleto + 900000}, '2024-01-05', '2024-01-05', '2024-02-10', 100.5, '14/{boleto}')")
+                api.Executar($"INSERT INTO RecebAuto (SeuNum_Rea, Banco_Rea, Empresa_rea, ObraPrc_Rea, NumVendPrc_Rea) VALUES ({boleto}, 32100, 32100, 'B3210', 1)")
+            Next
+
+            Dim texto = api.Postar("BoletoServices/GerarPDFCarne", "{""filtroChavesBoleto"": [{""banco"": 32100, ""seuNumero"": 32100}, {""banco"": 32100, ""seuNumero"": 32101}], " &
+                                   """CarneTresBoletosPaginaNaVertical"": true, ""CarneDoisBoletosPaginaNaHorizontal"": false}")
+
+            Dim pdf = Text.Encoding.ASCII.GetString(Convert.FromBase64String(CStr(JArray.Parse(texto)(0)("carne"))))
+            Assert.StartsWith("%PDF", pdf)
+            Assert.Contains("(Carne - credencial c32100)", pdf)
+            Assert.Contains("(Boleto do pedido 932100)", pdf)
+            Assert.Contains("(Boleto do pedido 932101)", pdf)
+        Finally
+            intermediario.Kill()
+        End Try
+    End Sub
+
+    ''' <summary>
     ''' A proposal's slip message takes the due date of the one installment the slip pays: two installments of the
     ''' proposal share the number and type and differ only in the general number, and only the slip's own (general
     ''' number 2) is printed.

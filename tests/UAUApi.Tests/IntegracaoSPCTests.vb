@@ -159,6 +159,34 @@ Public Class IntegracaoSPCTests
         Assert.Contains("não está vinculada a uma configuração", mensagem)
     End Sub
 
+    ''' <summary>
+    ''' An installment of a holder with birth date and address, sent to SPC Boa Vista at its company's configured address, is
+    ''' included as the bureau answers it (return code 00): its SPC record is kept, active, with the record sent.
+    ''' </summary>
+    <Fact>
+    Public Sub RemessaSPCIncluiParcelaQueOBureauAceita()
+        Dim porta = ApiFixture.PortaLivre()
+        Dim bureau = ApiFixture.IniciarStandIn("SpcBoaVista", "SpcBoaVistaStandIn.exe", porta)
+        Try
+            api.Executar("INSERT INTO Empresas (Codigo_emp, Desc_emp) VALUES (23100, 'SPC 23100')")
+            api.Executar("INSERT INTO Integracao (Num_int, Nome_int, Ativo_int) VALUES (23100, 'SPCBoaVista', 1)")
+            api.Executar($"INSERT INTO IntegracaoConfig (NumInt_intc, Configuracao_intc, Valor_intc, Ativo_intc) VALUES (23100, '23100', '{{""IdEmpresa"":23100,""Ip"":""127.0.0.1"",""Porta"":""{porta}"",""Sistema"":0}}', 1)")
+            api.Executar("INSERT INTO Pessoas (Cod_pes, Nome_pes, Tipo_pes, Cpf_pes, Dtnasc_pes) VALUES (23100, 'Titular 23100', 0, '23100000196', '1980-05-20')")
+            api.Executar("INSERT INTO PesEndereco (CodPes_pend, Tipo_pend, Endereco_pend, NumEnd_pend, Bairro_pend, Cidade_pend, UF_pend, CEP_pend) VALUES (23100, 0, 'Rua 23100', '10', 'Centro', 'Goiania', 'GO', '74000000')")
+
+            Dim texto = api.Postar("IntegracaoSPC/EnviarRemessaSPC", "{""acao"":""I"",""usuario_logado"":""API"",""numerosolicitantesp_c"":""S231"",""codigoacessosp_c"":231,""senhasp_c"":""s231"",""listaparcelastitular_selecionadas"":[" &
+                "{""Empresa"":23100,""Obra"":""S2310"",""NumVen"":23100,""TipoPar"":""P"",""numParc"":1,""NumParcGer"":1,""ValParc"":1234.5,""CodPes"":23100,""DataVenc"":""2024-01-10""}]}")
+
+            Assert.True(JObject.Parse(texto).Value(Of Boolean)("Sucesso"), texto)
+            Assert.Contains("INCLUSAO EFETUADA", texto)
+            Dim registro = Function(coluna As String) CStr(api.Executar($"SELECT {coluna} FROM SPCSerasa WHERE Empresa_spc = 23100 AND NumVen_spc = 23100"))
+            Assert.Equal("0", registro("Status_spc"))
+            Assert.Contains("23100000196", registro("RastreioEnvio_spc"))
+        Finally
+            bureau.Kill()
+        End Try
+    End Sub
+
     Private Function Linhas(rota As String, json As String) As IEnumerable(Of JToken)
         Return CType(JArray.Parse(api.Postar("IntegracaoSPC/" & rota, json))(0), JObject).Properties().First().Value.Skip(1)
     End Function

@@ -37,7 +37,7 @@ namespace Talledex.UAU.Cobranca.Services.Fabricas
         private PadraoCobranca            _padraoCobranca;
         private ResultadoServicosWeb      _resultadoWeb;
         private ServicosWebservice        _requestHttp;
-        private const string              url = "https://api.pjbank.com.br/";
+        private static readonly string    url = System.Configuration.ConfigurationManager.AppSettings["PJBankUrl"];
         private IntermediarioDigitalCob   _intermediario;
         private IntermediarioDigitalRepository _repository;
         private PJBankConsulta            _consulta;
