@@ -19,6 +19,8 @@ Public Class ApiFixture
     Public ReadOnly Property Cliente As HttpClient
     Public ReadOnly Property Site As String
     Public ReadOnly Property ConexaoBanco As String
+    ''' <summary>The port the site's Web.config names for the signature services (appSettings ClickSignUrl, AssineOnlineUrl).</summary>
+    Public ReadOnly Property PortaAssinaturas As Integer = PortaLivre()
 
     Public Sub New()
         Me.New(False)
@@ -26,10 +28,7 @@ Public Class ApiFixture
 
     ''' <param name="comOsChecks">True serves the site as start.sh does: its own Global.asax, behind its checks.</param>
     Friend Sub New(comOsChecks As Boolean)
-        Dim raiz = Path.GetDirectoryName(GetType(ApiFixture).Assembly.Location)
-        While Not File.Exists(Path.Combine(raiz, "Backend.sln"))
-            raiz = Path.GetDirectoryName(raiz.TrimEnd(Path.DirectorySeparatorChar))
-        End While
+        Dim raiz = ApiFixture.Raiz
         Dim publicado = Path.Combine(raiz, "out", "UAUApi")
         pasta = Path.Combine(Path.GetTempPath(), "uauapi-" & Guid.NewGuid().ToString("N"))
         Site = Path.Combine(pasta, "UAUApi")
@@ -44,6 +43,7 @@ Public Class ApiFixture
 
         File.WriteAllText(Path.Combine(Site, "Web.config"),
             File.ReadAllText(Path.Combine(publicado, "Web.config")).Replace("127.0.0.1,1433", $"127.0.0.1,{portaBanco}") _
+            .Replace("http://127.0.0.1:9310", $"http://127.0.0.1:{PortaAssinaturas}") _
             .Replace("<appSettings>", $"<appSettings>{Environment.NewLine}    <add key=""UsuarioDosTestes"" value=""{Usuario}"" />"))
         If comOsChecks Then
             File.Copy(Path.Combine(publicado, "Global.asax"), Path.Combine(Site, "Global.asax"))
@@ -110,6 +110,24 @@ Public Class ApiFixture
             Executar($"INSERT INTO ConfigGerais (Item_cfg, Configuracao_cfg, Valor_cfg) VALUES ('ConfGeral', 'WCaminhoFoto', '{anexos}')")
         End If
         Return anexos
+    End Function
+
+    ''' <summary>The repository's root: the folder above the tests that holds Backend.sln.</summary>
+    Friend Shared ReadOnly Property Raiz As String
+        Get
+            Dim pasta = Path.GetDirectoryName(GetType(ApiFixture).Assembly.Location)
+            While Not File.Exists(Path.Combine(pasta, "Backend.sln"))
+                pasta = Path.GetDirectoryName(pasta.TrimEnd(Path.DirectorySeparatorChar))
+            End While
+            Return pasta
+        End Get
+    End Property
+
+    ''' <summary>Starts the stand-in stubs/pasta (its Release build, programa) on the port and waits until it listens.</summary>
+    Friend Shared Function IniciarStandIn(pasta As String, programa As String, porta As Integer) As Process
+        Dim processo = Iniciar(Path.Combine(Raiz, "stubs", pasta, "bin", "Release", programa), $"--port {porta}")
+        Aguardar(porta, programa)
+        Return processo
     End Function
 
     Friend Shared Function PortaLivre() As Integer

@@ -114,4 +114,39 @@ Public Class DocumentosDigitaisIntegracaoTests
 
         Assert.Equal({"Doc EXT31200", "Doc EXT31201"}, documentos.Select(Function(d) CStr(d("Nome_envd"))).Where(Function(n) n.StartsWith("Doc EXT3120")).OrderBy(Function(n) n))
     End Sub
+
+    ''' <summary>
+    ''' An envelope sent to ClickSign (the signature services' stand-in) is written delivered, under the signature key the
+    ''' service made for it, with its document under the service's document key and its signers as the service kept them.
+    ''' </summary>
+    <Fact>
+    Public Sub EnvelopeEnviadoAClickSignEGravado()
+        api.Executar("INSERT INTO Integracao (Nome_int, Descr_int, DataCad_int, Ativo_int) SELECT 'UauApi', 'API 40100', '2024-01-01', 1 WHERE NOT EXISTS (SELECT 1 FROM Integracao WHERE Nome_int = 'UauApi')")
+        api.Executar("INSERT INTO Integracao (Nome_int, Descr_int, DataCad_int, Ativo_int) SELECT 'DocumentosDigitais', 'Documentos 40100', '2024-01-01', 1 WHERE NOT EXISTS (SELECT 1 FROM Integracao WHERE Nome_int = 'DocumentosDigitais')")
+        api.Executar("INSERT INTO IntegracaoConfig (NumInt_intc, Configuracao_intc, Valor_intc, Ativo_intc) SELECT MIN(Num_int), 'NameViewAtiva', 'DocuSign', 1 FROM Integracao WHERE Nome_int = 'DocumentosDigitais' " &
+            "AND NOT EXISTS (SELECT 1 FROM IntegracaoConfig INNER JOIN Integracao ON Num_int = NumInt_intc WHERE Nome_int = 'DocumentosDigitais' AND Configuracao_intc = 'NameViewAtiva')")
+        api.Executar("INSERT INTO Integracao (Nome_int, Descr_int, DataCad_int, Ativo_int) SELECT 'ClickSign', 'Assinatura 12140', '2099-12-13', 1 WHERE NOT EXISTS (SELECT 1 FROM Integracao WHERE Nome_int = 'ClickSign')")
+        Dim clickSign = CInt(api.Executar("SELECT Num_int FROM Integracao WHERE Nome_int = 'ClickSign' AND DataCad_int = (SELECT MAX(DataCad_int) FROM Integracao WHERE Nome_int = 'ClickSign')"))
+        For Each configuracao In {({"access_token", "token40100"}), ({"UrlProducao", "1"}), ({"HMAC", "segredo12140"})}
+            api.Executar($"INSERT INTO IntegracaoConfig (NumInt_intc, Configuracao_intc, Valor_intc, Ativo_intc) SELECT {clickSign}, '{configuracao(0)}', '{configuracao(1)}', 1 " &
+                $"WHERE NOT EXISTS (SELECT 1 FROM IntegracaoConfig WHERE NumInt_intc = {clickSign} AND Configuracao_intc = '{configuracao(0)}')")
+        Next
+        Dim resposta As String
+        Using servico = ApiFixture.IniciarStandIn("SignatureStandIn", "SignatureStandIn.exe", api.PortaAssinaturas)
+            Try
+                resposta = api.Postar("DocumentosDigitais/EnviarEnvelopeDeDocumento", $"{{""CodigoDoSistema"":{clickSign},""Mensagem"":""Contrato 40100"",""ListaDePessoas"":[" &
+                    "{""Email_enva"":""rui40100@doze.example"",""Nome_enva"":""Rui"",""Ordem_enva"":2},{""Email_enva"":""ana40100@doze.example"",""Nome_enva"":""Ana"",""Ordem_enva"":1}]," &
+                    """ListaDeDocumentos"":[{""DocumentoBase64_envd"":""QUJD"",""Extensao_envd"":""*.pdf"",""Nome_envd"":""Contrato"",""Ordem_envd"":1}]}")
+            Finally
+                servico.Kill()
+            End Try
+        End Using
+
+        Assert.Equal("""Envelope enviado""", resposta)
+        Dim envelope = CInt(api.Executar("SELECT Num_env FROM Envelopes WHERE Descricao_env = 'Contrato 40100'"))
+        Assert.Matches("^1 [0-9a-f-]{36}$", CStr(api.Executar($"SELECT CAST(Status_env AS varchar(3)) + ' ' + NumExterno_env FROM Envelopes WHERE Num_env = {envelope}")))
+        Assert.Matches("^Contrato [0-9a-f-]{36}$", CStr(api.Executar($"SELECT Nome_envd + ' ' + ParametroExterno_envd FROM EnvelopesDocs WHERE NumEnv_envd = {envelope}")))
+        Assert.Equal({"Ana ana40100@doze.example", "Rui rui40100@doze.example"}, From nome In {"Ana", "Rui"}
+                                                                                 Select $"{nome} {api.Executar($"SELECT Email_enva FROM EnvelopesAssinaturas INNER JOIN EnvelopesDocs ON Num_envd = NumEnvd_enva WHERE NumEnv_envd = {envelope} AND Nome_enva = '{nome}'")}")
+    End Sub
 End Class

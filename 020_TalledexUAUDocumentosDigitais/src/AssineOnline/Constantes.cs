@@ -44,7 +44,7 @@ namespace Talledex.UAU.DocumentosDigitais.AssineOnline
         /// Recomputed on every read, so the chosen host follows SistemaHelpers.IsDebug() at call
         /// time; a debug build always talks to the homologation API, a release build to production.
         /// </summary>
-        public static string UrlAssineOnline { get { return SistemaHelpers.IsDebug() ? URL_Teste : URL_Producao; } }
+        public static string UrlAssineOnline { get { return System.Configuration.ConfigurationManager.AppSettings["AssineOnlineUrl"] ?? (SistemaHelpers.IsDebug() ? URL_Teste : URL_Producao); } }
         public static string SiteAssineOnline { get { return SistemaHelpers.IsDebug() ? SITE_Teste : SITE_Producao; } }
         public static string KEY_API_TypeFile = "application/pdf";
         /// <summary>

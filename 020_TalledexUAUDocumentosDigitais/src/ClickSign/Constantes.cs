@@ -11,8 +11,8 @@ namespace Talledex.UAU.DocumentosDigitais.ClickSign
         /// <summary>
         /// Base addresses have no path, so the relative routes below resolve from the host root.
         /// </summary>
-        public static string URL_Producao = "https://app.clicksign.com";
-        public static string URL_Teste = "https://sandbox.clicksign.com";
+        public static string URL_Producao = System.Configuration.ConfigurationManager.AppSettings["ClickSignUrl"] ?? "https://app.clicksign.com";
+        public static string URL_Teste = System.Configuration.ConfigurationManager.AppSettings["ClickSignUrl"] ?? "https://sandbox.clicksign.com";
         /// <summary>
         /// Each route ends in "access_token=", so the token value is appended directly after it.
         /// </summary>
