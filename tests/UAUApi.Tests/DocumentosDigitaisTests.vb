@@ -148,4 +148,39 @@ Public Class DocumentosDigitaisTests
         Assert.Equal(Net.HttpStatusCode.OK, consentir())
         Assert.Equal("C21050 True", api.Executar($"SELECT CAST(Valor_intc AS varchar(20)) + ' ' + CASE WHEN Ativo_intc = 1 THEN 'True' ELSE 'False' END FROM IntegracaoConfig WHERE NumInt_intc = {integracao} AND Configuracao_intc = 'Code Gererate'"))
     End Sub
+
+    ''' <summary>
+    ''' The template made on Assine Online (the signature services' stand-in) for an envelope is read back into it once
+    ''' configured: the envelope of that template becomes ready to send (status 0) and keeps the template's files and signers.
+    ''' </summary>
+    <Fact>
+    Public Sub TemplateDaAssineOnlineVaiParaOEnvelope()
+        api.Executar("INSERT INTO Integracao (Nome_int, Descr_int, DataCad_int, Ativo_int) SELECT 'UauApi', 'API 40200', '2024-01-01', 1 WHERE NOT EXISTS (SELECT 1 FROM Integracao WHERE Nome_int = 'UauApi')")
+        api.Executar("INSERT INTO Integracao (Nome_int, Descr_int, DataCad_int, Ativo_int) SELECT 'AssineOnLine', 'Assinatura 40200', '2099-01-01', 1 WHERE NOT EXISTS (SELECT 1 FROM Integracao WHERE Nome_int = 'AssineOnLine')")
+        Dim integracao = CInt(api.Executar("SELECT Num_int FROM Integracao WHERE Nome_int = 'AssineOnLine' AND DataCad_int = (SELECT MAX(DataCad_int) FROM Integracao WHERE Nome_int = 'AssineOnLine')"))
+        Dim senha = Talledex.UAU.Injector.Clientes.FabricaServicos.CriarInstanciaObjeto(Of Talledex.UAU.Interfaces.Infra.Criptografia.IUAUCriptografia)().AlgorithmAes.Encriptografar("senha40200")
+        For Each configuracao In {({"username", "ana40200@doze.example"}), ({"password", senha})}
+            api.Executar($"INSERT INTO IntegracaoConfig (NumInt_intc, Configuracao_intc, Valor_intc, Ativo_intc) SELECT {integracao}, '{configuracao(0)}', '{configuracao(1)}', 1 " &
+                $"WHERE NOT EXISTS (SELECT 1 FROM IntegracaoConfig WHERE NumInt_intc = {integracao} AND Configuracao_intc = '{configuracao(0)}')")
+        Next
+        Dim resposta As HttpResponseMessage
+        Using servico = ApiFixture.IniciarStandIn("SignatureStandIn", "SignatureStandIn.exe", api.PortaAssinaturas), assine As New HttpClient With {.BaseAddress = New Uri($"http://127.0.0.1:{api.PortaAssinaturas}/")}
+            Try
+                Dim token = Newtonsoft.Json.Linq.JObject.Parse(assine.PostAsync("oauth", New FormUrlEncodedContent(New Dictionary(Of String, String) From {
+                    {"grant_type", "password"}, {"username", "ana40200@doze.example"}, {"password", "senha40200"}})).Result.Content.ReadAsStringAsync().Result)("access_token")
+                assine.DefaultRequestHeaders.Authorization = New Headers.AuthenticationHeaderValue("Bearer", CStr(token))
+                Dim modelo = Newtonsoft.Json.Linq.JObject.Parse(assine.PostAsync("v1/workflow-template", New StringContent("{""type"":1,""name"":""Contrato 40200"",""template"":{""files"":[{""idFile"":40200,""name"":""Contrato""," &
+                    """workflowSteps"":[{""action"":1,""signatureType"":1,""user"":{""name"":""Ana"",""email"":""ana40200@doze.example""}}]}]}}", Text.Encoding.UTF8, "application/json")).Result.Content.ReadAsStringAsync().Result)("id")
+                api.Executar($"INSERT INTO Envelopes (NumInt_env, NumExterno_env, Descricao_env, Status_env, UsrCad_env, DataCad_env) VALUES ({integracao}, '{modelo}', 'Contrato 40200', 1, 'U40200', '2024-03-01')")
+                resposta = api.Cliente.GetAsync($"api/v1/DocumentosDigitais/AssineOnLineConfigTemplate?id={modelo}").Result
+            Finally
+                servico.Kill()
+            End Try
+        End Using
+
+        Assert.True(resposta.IsSuccessStatusCode, resposta.Content.ReadAsStringAsync().Result)
+        Assert.Equal("0", CStr(api.Executar("SELECT Status_env FROM Envelopes WHERE Descricao_env = 'Contrato 40200'")))
+        Dim arquivo = Newtonsoft.Json.Linq.JObject.Parse(CStr(api.Executar("SELECT ParametrosExterno_env FROM Envelopes WHERE Descricao_env = 'Contrato 40200'")))("template")("files")(0)
+        Assert.Equal("Contrato ana40200@doze.example", $"{arquivo("name")} {arquivo("workflowSteps")(0)("user")("email")}")
+    End Sub
 End Class

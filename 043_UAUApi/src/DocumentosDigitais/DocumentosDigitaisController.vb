@@ -77,6 +77,7 @@ Public Class DocumentosDigitaisController
 
                 Dim resultadoExecucao As New Talledex.UAU.Comp.ResultadoExecucao()
                 resultadoExecucao.AddMensagem("Enviado com sucesso!")
+                resultadoExecucao.Sucesso = True
                 Return ResponseHandler.OkResultadoExecusao(resultadoExecucao)
             Else
                 Return ResponseHandler.BadRequest("Não foi possível realizar o consentimento por falta de informações.")
