@@ -115,7 +115,7 @@ namespace Talledex.UAU.DocumentosDigitais.DocuSign
                 rUrl = URL_Producao;
             }
 
-            return rUrl;
+            return System.Configuration.ConfigurationManager.AppSettings["DocuSignUrl"] ?? rUrl;
         }
 
         #endregion Métodos
