@@ -23,6 +23,8 @@ Public Class ApiFixture
     Public ReadOnly Property PortaSite As Integer = PortaLivre()
     ''' <summary>The port the site's Web.config names for the payment intermediary (appSettings PJBankUrl).</summary>
     Public ReadOnly Property PortaPJBank As Integer = PortaLivre()
+    ''' <summary>The port the site's Web.config names for the signature services (appSettings ClickSignUrl, AssineOnlineUrl).</summary>
+    Public ReadOnly Property PortaAssinaturas As Integer = PortaLivre()
 
     Public Sub New()
         Me.New(False)
@@ -47,6 +49,7 @@ Public Class ApiFixture
             File.ReadAllText(Path.Combine(publicado, "Web.config")).Replace("127.0.0.1,1433", $"127.0.0.1,{portaBanco}") _
             .Replace("http://127.0.0.1:9311/", $"http://127.0.0.1:{PortaPJBank}/") _
             .Replace("127.0.0.1:9001/", $"127.0.0.1:{PortaSite}/") _
+            .Replace("http://127.0.0.1:9310", $"http://127.0.0.1:{PortaAssinaturas}") _
             .Replace("<appSettings>", $"<appSettings>{Environment.NewLine}    <add key=""UsuarioDosTestes"" value=""{Usuario}"" />"))
         If comOsChecks Then
             File.Copy(Path.Combine(publicado, "Global.asax"), Path.Combine(Site, "Global.asax"))
