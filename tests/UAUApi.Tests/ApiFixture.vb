@@ -124,7 +124,7 @@ Public Class ApiFixture
     ''' With a temporary folder, the program keeps its temporary files there (the web host's shadow copy of the site's bin
     ''' is some 125 MB a run), so they go when the folder is deleted.
     ''' </summary>
-    Private Shared Function Iniciar(programa As String, argumentos As String, Optional temporaria As String = Nothing) As Process
+    Friend Shared Function Iniciar(programa As String, argumentos As String, Optional temporaria As String = Nothing) As Process
         Dim info As New ProcessStartInfo("mono", $"""{programa}"" {argumentos}") With {
             .UseShellExecute = False, .RedirectStandardOutput = True, .RedirectStandardError = True}
         If temporaria IsNot Nothing Then info.EnvironmentVariables("TMPDIR") = temporaria
@@ -134,7 +134,7 @@ Public Class ApiFixture
         Return processo
     End Function
 
-    Private Shared Sub Aguardar(porta As Integer, nome As String)
+    Friend Shared Sub Aguardar(porta As Integer, nome As String)
         Dim limite = DateTime.Now.AddSeconds(60)
         Do
             Try

@@ -267,11 +267,16 @@ namespace Talledex.UAU.Cobrancas.Services.Data
                 IResultado resultadoUpdate = Atualizar(transacao);
                 if (resultadoUpdate.Sucesso == false)
                 {
+                    trans.RollbackTransaction();
                     return resultadoUpdate;
                 }
 
                 var status = DTO.StatusProcessamento.EnStatusProcessamento.BuscarPorCodigo(transacao.StatusPixCob_Ptc);
 
+                if (status == null || !status.Descricao.Equals("CONCLUIDA"))
+                {
+                    trans.CommitTransaction();
+                }
                 if (status != null)
                 {
                     if (status.Descricao.Equals("CONCLUIDA"))
