@@ -22,6 +22,7 @@ iniciar sqlserver stubs/SqlServerStandIn/bin/Release/SqlServerStandIn.exe --port
   --schema 078_TalledexUAURepositorio/src/Schema.sql --database out/uau.db
 iniciar supportsite stubs/SupportSite/bin/Release/SupportSite.exe --port 9001
 iniciar assinaturas stubs/SignatureStandIn/bin/Release/SignatureStandIn.exe --port 9310
+iniciar pixbancos stubs/PixBancos/bin/Release/PixBancos.exe --port 9110
 iniciar pjbank stubs/PJBank/bin/Release/PJBankStandIn.exe --port 9311
 iniciar spcboavista stubs/SpcBoaVista/bin/Release/SpcBoaVistaStandIn.exe --port 9320
 mono stubs/WebHost/bin/Release/UauWebHost.exe --address 127.0.0.1 --port 9000 --root out/UAUApi
