@@ -16,6 +16,7 @@ Public Class ApiFixture
     Private ReadOnly servidor As Process
     Private ReadOnly banco As Process
     Private ReadOnly pasta As String
+    Private correio As Process
     Public ReadOnly Property Cliente As HttpClient
     Public ReadOnly Property Site As String
     Public ReadOnly Property ConexaoBanco As String
@@ -112,6 +113,38 @@ Public Class ApiFixture
         Return anexos
     End Function
 
+    ''' <summary>
+    ''' Gives the login a mail account (UsuarioEmail, "SMTP Padrão") and a corporate account of the same name
+    ''' (EmailCorporativo) on the mail server the tests start on first use: MailDev (npm, installed by .ci/run), which asks
+    ''' the account's login and password and keeps each message as a .eml file in the run's folder "correio".
+    ''' </summary>
+    Public Sub ContaDeEmail(login As String)
+        Dim senha = FabricaServicos.CriarInstanciaObjeto(Of IUAUCriptografia)().AlgorithmAes.Encriptografar("senha-smtp")
+        If correio Is Nothing Then
+            Dim porta = PortaLivre()
+            correio = Process.Start(New ProcessStartInfo("maildev", $"--smtp {porta} --ip 127.0.0.1 --disable-web --silent " &
+                $"--incoming-user smtp --incoming-pass senha-smtp --mail-directory ""{Path.Combine(pasta, "correio")}""") With {.UseShellExecute = False})
+            Aguardar(porta, "MailDev")
+            Executar($"INSERT INTO ConfiguracaoEmail (ServidorSmtp_ConfEm, PortaSMTP_ConfEm, UsarSSL_confEm) VALUES ('127.0.0.1', '{porta}', 0)")
+        End If
+        Executar("INSERT INTO UsuarioEmail (ServidorSmtp_UsrEmail, Usr_UsrEmail, UsuarioSMTP_UsrEmail, SenhaSMTP_UsrEmail, TipoEnvio_UsrEmail, Remetente_UsrEmail) " &
+                 $"VALUES ('127.0.0.1', '{login}', 'smtp', '{senha}', 'SMTP Padrão', '{login}@example.com')")
+        Executar("INSERT INTO EmailCorporativo (EmailRemetente_EmailCorp, ServidorSMTP_EmailCorp, NomeRemetente_EmailCorp, UsuarioSMTP_EmailCorp, SenhaSMTP_EmailCorp, TipoEnvio_EmailCorp) " &
+                 $"VALUES ('{login}', '127.0.0.1', '{login}', 'smtp', '{senha}', 'SMTP Padrão')")
+    End Sub
+
+    ''' <summary>The message the mail server got for the address, waiting a little for it; Nothing when none came.</summary>
+    Public Function EmailRecebido(destinatario As String) As MimeKit.MimeMessage
+        For tentativa = 1 To 20
+            For Each arquivo In If(Directory.Exists(Path.Combine(pasta, "correio")), Directory.GetFiles(Path.Combine(pasta, "correio"), "*.eml"), {})
+                Dim mensagem = MimeKit.MimeMessage.Load(arquivo)
+                If mensagem.To.Mailboxes.Concat(mensagem.Cc.Mailboxes).Any(Function(m) m.Address = destinatario) Then Return mensagem
+            Next
+            Thread.Sleep(250)
+        Next
+        Return Nothing
+    End Function
+
     Friend Shared Function PortaLivre() As Integer
         Dim listener As New TcpListener(IPAddress.Loopback, 0)
         listener.Start()
@@ -150,7 +183,7 @@ Public Class ApiFixture
 
     Public Sub Dispose() Implements IDisposable.Dispose
         Cliente.Dispose()
-        For Each processo In {servidor, banco}
+        For Each processo In {servidor, banco, correio}.Where(Function(p) p IsNot Nothing)
             If Not processo.HasExited Then processo.Kill()
             processo.WaitForExit(10000)
         Next

@@ -213,7 +213,7 @@ Public Class AtendimentoTests
         Assert.Equal(1L, CLng(api.Executar("SELECT COUNT(*) FROM Atendimento WHERE CodPes_atd = 14002")))
     End Sub
 
-    ''' <summary>GerarAtendimentoPorChatOnlineCliente sends the evaluation mail of the ticket it has just closed, from the attendant's mail account: with no account set up for the attendant, the answer tells of it.</summary>
+    ''' <summary>GerarAtendimentoPorChatOnlineCliente sends the evaluation mail of the ticket it has just closed, from the attendant's mail account, to the client's address.</summary>
     <Fact>
     Public Sub AtendimentoPorChatEnviaAvaliacao()
         api.Executar("INSERT INTO Pessoas (Cod_pes, Nome_pes, Cpf_pes, Status_pes, Email_pes) VALUES (20260, 'Cliente Chat 20260', '20260202649', 0, 'cliente20260@example.com')")
@@ -230,8 +230,11 @@ Public Class AtendimentoTests
         Dim pedido = "{""dados_atendimento"":{""CPF"":""202.602.026-49"",""NomeCliente"":""Cliente Chat 20260"",""CodCategoria"":""AT20260"",""DescAtendimento"":""Duvida 20260"",""DescChat"":""Respondida""," &
             """UsrAtendente"":""cht20260"",""CanalComunicacao"":""20260"",""Email"":"""",""CodAtd"":""0""}}"
 
-        Dim resposta = api.Cliente.PostAsync("api/v1/Atendimento/GerarAtendimentoPorChatOnlineCliente", New StringContent(pedido, Text.Encoding.UTF8, "application/json")).Result
-        Assert.Contains("conta usuario/email  cht20260", resposta.Content.ReadAsStringAsync().Result)
+        api.ContaDeEmail("cht20260")
+
+        Dim resposta = JObject.Parse(api.Postar("Atendimento/GerarAtendimentoPorChatOnlineCliente", pedido))
+        Assert.True(resposta.Value(Of Boolean)("_Sucesso"), resposta.ToString())
+        Assert.Equal("Avaliação de atendimento", api.EmailRecebido("cliente20260@example.com")?.Subject)
         Assert.Equal(1L, CLng(api.Executar("SELECT COUNT(*) FROM Atendimento WHERE CodPes_atd = 20260 AND Status_atd = 1")))
     End Sub
 
