@@ -128,9 +128,9 @@ Public Class ApiFixture
             Executar($"INSERT INTO ConfiguracaoEmail (ServidorSmtp_ConfEm, PortaSMTP_ConfEm, UsarSSL_confEm) VALUES ('127.0.0.1', '{porta}', 0)")
         End If
         Executar("INSERT INTO UsuarioEmail (ServidorSmtp_UsrEmail, Usr_UsrEmail, UsuarioSMTP_UsrEmail, SenhaSMTP_UsrEmail, TipoEnvio_UsrEmail, Remetente_UsrEmail) " &
-                 $"VALUES ('127.0.0.1', '{login}', 'smtp', '{senha}', 'SMTP Padrão', '{login}@example.com')")
+                 $"SELECT '127.0.0.1', '{login}', 'smtp', '{senha}', 'SMTP Padrão', '{login}@example.com' WHERE NOT EXISTS (SELECT 1 FROM UsuarioEmail WHERE Usr_UsrEmail = '{login}')")
         Executar("INSERT INTO EmailCorporativo (EmailRemetente_EmailCorp, ServidorSMTP_EmailCorp, NomeRemetente_EmailCorp, UsuarioSMTP_EmailCorp, SenhaSMTP_EmailCorp, TipoEnvio_EmailCorp) " &
-                 $"VALUES ('{login}', '127.0.0.1', '{login}', 'smtp', '{senha}', 'SMTP Padrão')")
+                 $"SELECT '{login}', '127.0.0.1', '{login}', 'smtp', '{senha}', 'SMTP Padrão' WHERE NOT EXISTS (SELECT 1 FROM EmailCorporativo WHERE EmailRemetente_EmailCorp = '{login}')")
     End Sub
 
     ''' <summary>The message the mail server got for the address, waiting a little for it; Nothing when none came.</summary>
@@ -144,6 +144,31 @@ Public Class ApiFixture
         Next
         Return Nothing
     End Function
+
+    ''' <summary>Runs the calls with ConfGeral wEnviaEmailExterno "Sim" (pendencies' and tickets' notices also go by mail), then takes it away.</summary>
+    Public Sub ComEmailExterno(chamadas As Action)
+        Executar("INSERT INTO ConfigGerais (Item_cfg, Configuracao_cfg, Valor_cfg) VALUES ('ConfGeral', 'wEnviaEmailExterno', 'Sim')")
+        Try
+            chamadas()
+        Finally
+            Executar("DELETE FROM ConfigGerais WHERE Item_cfg = 'ConfGeral' AND Configuracao_cfg = 'wEnviaEmailExterno'")
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' A comment category whose workflow (link number vinculo) has one step for the responsible, with mail or not, and
+    ''' that asks for the client's evaluation when the ticket closes.
+    ''' </summary>
+    Public Sub CategoriaComFluxo(categoria As String, vinculo As Integer, responsavel As String, comEmail As Boolean)
+        Executar($"INSERT INTO CategoriasDeComentario (Codigo_cger, Desc_cger, NumVcwf_CGer, GerarAvaliacao_cger) VALUES ('{categoria}', 'Categoria {vinculo}', {vinculo}, 1)")
+        Executar($"INSERT INTO VinculoCategoriaWorkFlow (Num_vcwf, Tipo_vcwf) VALUES ({vinculo}, 0)")
+        Executar($"INSERT INTO WorkFlow (NumVcwf_Wkf, NumWorkflow_wkf, DataCad_wkf, UsrCad_wkf, Prazo_wkf) VALUES ({vinculo}, 1, '2026-01-01', '{responsavel}', 1)")
+        Executar("INSERT INTO PassoWorkflow (NumVcwf_pwf, NumWorkflow_pwf, NumPasso_pwf, UsrResp_pwf, Obs_pwf, ComEmail_pwf, TempoTermino_pwf, UsrCad_pwf, DataCad_pwf, Decisao_pwf, VisivelUAUweb_pwf, MultiplaResposta_pwf) " &
+                 $"VALUES ({vinculo}, 1, 1, '{responsavel}', 'Passo {vinculo}', {If(comEmail, 1, 0)}, 1, '{responsavel}', '2026-01-01', 0, 0, 0)")
+        Executar($"INSERT INTO PassoWorkFlowSeq (NumPasso_pwfs, NumWorkflow_pwfs, NumVcwf_pwfs, Num_pwfs, NumSeq_pwfs, Caminho_pwfs) VALUES (1, 1, {vinculo}, 1, NULL, 0)")
+        Executar("INSERT INTO ConfigAvaliacaoAtendimento (Num_caa, UsrAlt_caa, Mensagem_caa, AtInat_caa, DataAlt_caa) SELECT 1, 'TESTES', '{\rtf1\ansi Atendimento $#Atendimento#$ encerrado.\par}', 0, '2026-01-01' " &
+                 "WHERE NOT EXISTS (SELECT 1 FROM ConfigAvaliacaoAtendimento)")
+    End Sub
 
     Friend Shared Function PortaLivre() As Integer
         Dim listener As New TcpListener(IPAddress.Loopback, 0)

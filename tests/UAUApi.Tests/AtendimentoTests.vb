@@ -558,4 +558,94 @@ Public Class AtendimentoTests
         Assert.Equal(0L, CLng(api.Executar($"SELECT Status_pen FROM Pendencia WHERE QuemR_Pen = 'wf165b' AND Num_pen = {num} AND Desc_pen = 'IDENTIFICADOR: 16500 Orcar'")))
         Assert.Equal("Orcar de novo", api.Executar($"SELECT Obs_pdo FROM PendenciaObs WHERE QuemRPen_pdo = 'wf165b' AND NumPen_pdo = {num} AND Tipo_pdo = 3"))
     End Sub
+
+    ''' <summary>GerarPendencia with the external mail asked mails the new pendency to its responsible's address, from the signed-in user's account.</summary>
+    <Fact>
+    Public Sub GeraPendenciaEnviaEmailAoResponsavel()
+        api.Permitir("GEPENDEN")
+        api.ContaDeEmail(ApiFixture.Usuario)
+        api.Executar("INSERT INTO Usuarios (Login_usr, Nome_usr, Email_usr, Status_usr, RepresentaGrupo_usr, RepresentaDepartamento_usr) VALUES ('pm66001', 'Destino 66001', 'pm66001@example.com', 0, 0, 0)")
+
+        api.Postar("Atendimento/GerarPendencia", "{""usuariouau_destino"":""pm66001"",""data_prevista"":""2026-05-20T00:00:00"",""data_aviso"":""2026-05-18T00:00:00""," &
+            """hora_aviso"":""2026-05-18T08:30:00"",""mensagem"":""Conferir medicao 66001"",""geraremail_interno"":true,""gerar_email_externo"":true}")
+        Dim email = api.EmailRecebido("pm66001@example.com")
+        Assert.Equal("Mensagem Externa do Uau!", email?.Subject)
+        Assert.Contains("Conferir medicao 66001", email.HtmlBody)
+    End Sub
+
+    ''' <summary>ManterPendencia with mail and external mail asked mails the new pendency to its responsible, from the account of the user the call names.</summary>
+    <Fact>
+    Public Sub MantemPendenciaEnviaEmailAoResponsavel()
+        api.ContaDeEmail("lanc66")
+        api.Executar("INSERT INTO Usuarios (Login_usr, Nome_usr, Email_usr, RepresentaGrupo_usr, RepresentaDepartamento_usr) VALUES ('pm66002', 'Destino 66002', 'pm66002@example.com', 0, 0)")
+
+        Assert.Equal("true", api.Postar("Atendimento/ManterPendencia", "{""pend_info"":{""quemr_pen"":""pm66002"",""qdol_pen"":""2026-06-01T08:00:00"",""num_pen"":0,""desc_pen"":""Vistoria 66002""," &
+            """queml_pen"":""lanc66"",""dtprev_pen"":""2026-06-09T00:00:00"",""status_pen"":0,""comemail_pen"":1,""numdoc_pen"":"""",""empresa_pen"":1,""dtaviso_pen"":""2026-06-08T00:00:00"",""hraviso_pen"":""2026-06-08T09:00:00""}," &
+            """chave_vinculo"":"""",""gera_email"":true,""gera_aviso"":false,""usuario_logado"":""lanc66"",""email_externo"":true}"))
+        Dim email = api.EmailRecebido("pm66002@example.com")
+        Assert.Equal("Mensagem Externa do Uau!", email?.Subject)
+        Assert.Contains("Vistoria 66002", email.HtmlBody)
+    End Sub
+
+    ''' <summary>AlterarResponsPend, with external mail on (ConfGeral wEnviaEmailExterno), mails the moved pendency to its new responsible, from the old one's account.</summary>
+    <Fact>
+    Public Sub TransfereAPendenciaEnviaEmail()
+        api.ContaDeEmail("pm66003")
+        api.Executar("INSERT INTO Usuarios (Login_usr, Nome_usr, Email_usr, RepresentaGrupo_usr, RepresentaDepartamento_usr) VALUES ('pm66004', 'Novo 66004', 'pm66004@example.com', 0, 0)")
+        api.Executar("INSERT INTO Pendencia (QuemR_Pen, QdoL_pen, Num_pen, Desc_pen, QuemL_pen, DtPrev_pen, Status_pen, ComEmail_pen, NumDoc_pen, Empresa_pen) " &
+            "VALUES ('pm66003', '2026-04-01 09:00:00', 1, 'Vistoria 66003', 'lanc66', '2026-04-10', 0, 1, '', 1)")
+        api.Executar("INSERT INTO PassoWorkflowPend (NumVtwf_pwfp, NumPasso_pwfp, UsrResp_pwfp, QuemRPen_pwfp, QdoLPen_pwfp, NumPen_pwfp) VALUES (66003, 1, 'pm66003', 'pm66003', '2026-04-01 09:00:00', 1)")
+
+        api.ComEmailExterno(Sub() Assert.Equal("true", api.Postar("Atendimento/AlterarResponsPend", "{""num_pend"":1,""quem_r"":""pm66003"",""qdo_l"":""2026-04-01T09:00:00"",""novo_resp"":""pm66004""}")))
+        Dim email = api.EmailRecebido("pm66004@example.com")
+        Assert.Equal("Mensagem Externa do Uau!", email?.Subject)
+        Assert.Contains("Vistoria 66003", email.HtmlBody)
+    End Sub
+
+    ''' <summary>GerenciaManutencaoPendencia, resolving a pendency with mail and external mail on, mails its conclusion to whoever launched it, from the responsible's account.</summary>
+    <Fact>
+    Public Sub ResolvePendenciaEnviaEmailAQuemLancou()
+        api.ContaDeEmail("pm66005")
+        api.Executar("INSERT INTO Usuarios (Login_usr, Nome_usr, Email_usr, RepresentaGrupo_usr, RepresentaDepartamento_usr) VALUES ('pm66005', 'Resolve 66005', '', 0, 0), ('lanc66b', 'Lanca 66', 'lanc66b@example.com', 0, 0)")
+        api.Executar("INSERT INTO UsrProg (User_up, Prog_up, Atrib_up) VALUES ('pm66005', 'GEPENDEN', 126)")
+        api.Executar("INSERT INTO Pendencia (QuemR_Pen, QdoL_pen, Num_pen, Desc_pen, QuemL_pen, DtPrev_pen, Status_pen, ComEmail_pen, NumDoc_pen, Empresa_pen) " &
+            "VALUES ('pm66005', '2026-08-03 08:00:00', 1, 'Trocar vidro 66005', 'lanc66b', '2026-08-07', 0, 1, '', 1)")
+
+        api.ComEmailExterno(Sub() api.Postar("Atendimento/GerenciaManutencaoPendencia", "{""pend_info"":{""quemr_pen"":""pm66005"",""qdol_pen"":""2026-08-03T08:00:00"",""num_pen"":1,""desc_pen"":""Trocar vidro 66005"",""queml_pen"":""lanc66b""," &
+            """qdor_pen"":""2026-08-05T16:00:00"",""dtprev_pen"":""2026-08-07T00:00:00"",""status_pen"":1,""comemail_pen"":1,""numdoc_pen"":"""",""empresa_pen"":1,""dtaviso_pen"":""2026-08-03T00:00:00"",""hraviso_pen"":""1900-01-01T08:00:00""}," &
+            """pendobs_info"":{""num_pdo"":1,""quemrpen_pdo"":""pm66005"",""qdolpen_pdo"":""2026-08-03T08:00:00"",""numpen_pdo"":1,""usrcad_pdo"":""pm66005"",""obs_pdo"":""Vidro 66005 trocado"",""datacad_pdo"":""2026-08-05T16:00:00"",""visiveluauweb_pdo"":0,""tipo_pdo"":0}," &
+            """pendpasso_info"":{""quemrpen_ppwpr"":""pm66005"",""qdolpen_ppwpr"":""2026-08-03T08:00:00"",""numpen_ppwpr"":1}}"))
+        Dim email = api.EmailRecebido("lanc66b@example.com")
+        Assert.Equal("Mensagem Externa do Uau!", email?.Subject)
+        Assert.Contains("Vidro 66005 trocado", email.HtmlBody)
+    End Sub
+
+    ''' <summary>GravarAtendimento, with external mail on, mails the pendency of its workflow's step (a step with mail) to the step's responsible, from the ticket's responsible's account.</summary>
+    <Fact>
+    Public Sub GravaAtendimentoEnviaEmailDoPasso()
+        api.Executar("INSERT INTO Pessoas (Cod_pes, Nome_pes) VALUES (66030, 'Cliente 66030')")
+        api.Executar("INSERT INTO Usuarios (Login_usr, Nome_usr, Email_usr, RepresentaGrupo_usr, RepresentaDepartamento_usr) VALUES ('wf66030', 'Passo 66030', 'wf66030@example.com', 0, 0)")
+        api.CategoriaComFluxo("AT66030", 66030, "wf66030", True)
+        api.ContaDeEmail("wf66030")
+
+        api.ComEmailExterno(Sub() api.Postar("Atendimento/GravarAtendimento", "{""atendimento"":{""codcateg_atd"":""AT66030"",""descr_atd"":""Porta empenada 66030"",""usrrespon_atd"":""wf66030"",""usrcad_atd"":""wf66030""," &
+            """codpes_atd"":66030,""retoraten_atd"":0,""datacad_atd"":""2026-07-01T10:00:00""}}"))
+        Dim email = api.EmailRecebido("wf66030@example.com")
+        Assert.Equal("Mensagem Externa do Uau!", email?.Subject)
+        Assert.Contains("Passo 66030", email.HtmlBody)
+    End Sub
+
+    ''' <summary>GravarAtendimentoAutomatico, for an action whose ticket closes at once in a category that asks for an evaluation, mails the evaluation to the sale's client from the action's responsible's account.</summary>
+    <Fact>
+    Public Sub AtendimentoAutomaticoEnviaAvaliacao()
+        api.Executar("INSERT INTO Pessoas (Cod_pes, Nome_pes, Email_pes) VALUES (66040, 'Comprador 66040', 'cli66040@example.com')")
+        api.Executar("INSERT INTO Vendas (Empresa_ven, Obra_Ven, Num_Ven, Cliente_Ven) VALUES (66040, 'AU66', 66040, 66040)")
+        api.Executar("INSERT INTO Usuarios (Login_usr, Nome_usr, RepresentaGrupo_usr, RepresentaDepartamento_usr) VALUES ('auto66', 'Automatico 66', 0, 0)")
+        api.CategoriaComFluxo("AT66040", 66040, "auto66", False)
+        api.Executar("INSERT INTO ConfigAtendimentoAutomatico (NumAcao_caa, CodigoCger_caa, NumCcm_caa, GerarAtdEncerrado_caa, DescrAtd_caa, UsrResp_caa) VALUES (66040, 'AT66040', 66040, 1, 'Boleto enviado 66040', 'auto66')")
+        api.ContaDeEmail("auto66")
+
+        api.Postar("Atendimento/GravarAtendimentoAutomatico", "{""empresa"":""66040"",""obra"":""AU66"",""numero_venda"":""66040"",""acao_atendimento"":66040,""comentario"":""Segunda via 66040""}")
+        Assert.Equal("Avaliação de atendimento", api.EmailRecebido("cli66040@example.com")?.Subject)
+    End Sub
 End Class

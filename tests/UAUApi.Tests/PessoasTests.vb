@@ -919,4 +919,16 @@ Public Class PessoasTests
         Assert.Equal({"29260 Apartamento 29260 A-101 | A-102", "29261 Garagem 29261 Não Personalizado"},
                      unidades.Select(Function(u) $"{u("Produto")} {u("DescricaoProduto")} {CStr(u("Identificador")).Trim()}").OrderBy(Function(u) u))
     End Sub
+
+    ''' <summary>RecuperarCredenciaisUAUWeb mails a person's portal login to their address, from the signed-in user's account.</summary>
+    <Fact>
+    Public Sub RecuperaCredenciaisPorEmail()
+        api.ContaDeEmail(ApiFixture.Usuario)
+        api.Executar("INSERT INTO Pessoas (Cod_pes, Nome_pes, Login_pes, Senha_pes, Email_pes) VALUES (66010, 'Cliente 66010', 'cli66010', '', 'cli66010@example.com')")
+
+        Assert.Contains("Foi enviado um e-mail com suas credenciais.", api.Postar("Pessoas/RecuperarCredenciaisUAUWeb", "{""Login"":""cli66010""}"))
+        Dim email = api.EmailRecebido("cli66010@example.com")
+        Assert.Equal("Recuperação de Senha UAUWeb", email?.Subject)
+        Assert.Contains("Login: cli66010", email.HtmlBody)
+    End Sub
 End Class

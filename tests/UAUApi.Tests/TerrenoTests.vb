@@ -230,4 +230,19 @@ Public Class TerrenoTests
         Assert.Equal(1, CInt(api.Executar("SELECT COUNT(*) FROM VinculoTabelaWorkFlow WHERE Num_vtwf = 16600")))
         Assert.Equal(1, CInt(api.Executar("SELECT COUNT(*) FROM Terreno WHERE Codigo_Terr = 'T16600' AND Numvtwf_Terr IS NULL AND CodCateg_Terr IS NULL")))
     End Sub
+
+    ''' <summary>A new plot in a category with a workflow whose step has mail, saved with external mail on, mails the step's pendency to its responsible, from the saving user's account.</summary>
+    <Fact>
+    Public Sub TerrenoComFluxoEnviaEmailDoPasso()
+        api.Permitir("VBTERRENO")
+        api.Executar("INSERT INTO Usuarios (Login_usr, Nome_usr, Email_usr, RepresentaGrupo_usr, RepresentaDepartamento_usr) VALUES ('tr66060', 'Passo 66060', 'tr66060@example.com', 0, 0)")
+        api.CategoriaComFluxo("TR66060", 66060, "tr66060", True)
+        api.ContaDeEmail(ApiFixture.Usuario)
+
+        api.ComEmailExterno(Sub() api.Postar("Terreno/GravarTerreno", "{""login_usuario"":""TESTES"",""cod_terreno"":""T66060"",""desc_terreno"":""Gleba 66060"",""descdetalhada_terreno"":""Perto do rio""," &
+            """area_total"":1000,""codigo_categ"":""TR66060"",""coordenadas"":[]}"))
+        Dim email = api.EmailRecebido("tr66060@example.com")
+        Assert.Equal("Mensagem Externa do Uau!", email?.Subject)
+        Assert.Contains("T66060", email.HtmlBody)
+    End Sub
 End Class
