@@ -625,27 +625,28 @@ Public Class AtendimentoTests
     Public Sub GravaAtendimentoEnviaEmailDoPasso()
         api.Executar("INSERT INTO Pessoas (Cod_pes, Nome_pes) VALUES (66030, 'Cliente 66030')")
         api.Executar("INSERT INTO Usuarios (Login_usr, Nome_usr, Email_usr, RepresentaGrupo_usr, RepresentaDepartamento_usr) VALUES ('wf66030', 'Passo 66030', 'wf66030@example.com', 0, 0)")
-        api.CategoriaComFluxo("AT66030", 66030, "wf66030", True)
+        api.CategoriaComFluxo("AT66030", 6603, "wf66030", True)
+        api.Executar("INSERT INTO CanalComunicacao (Num_Ccm, Descr_Ccm, UsrCad_Ccm, DataCad_Ccm, AtInat_Ccm) VALUES (6603, 'Telefone 6603', 'wf66030', '2026-01-01', 0)")
         api.ContaDeEmail("wf66030")
 
         api.ComEmailExterno(Sub() api.Postar("Atendimento/GravarAtendimento", "{""atendimento"":{""codcateg_atd"":""AT66030"",""descr_atd"":""Porta empenada 66030"",""usrrespon_atd"":""wf66030"",""usrcad_atd"":""wf66030""," &
-            """codpes_atd"":66030,""retoraten_atd"":0,""datacad_atd"":""2026-07-01T10:00:00""}}"))
+            """numccm_atd"":6603,""codpes_atd"":66030,""retoraten_atd"":0,""datacad_atd"":""2026-07-01T10:00:00""}}"))
         Dim email = api.EmailRecebido("wf66030@example.com")
         Assert.Equal("Mensagem Externa do Uau!", email?.Subject)
-        Assert.Contains("Passo 66030", email.HtmlBody)
+        Assert.Contains("Passo 6603", email.HtmlBody)
     End Sub
 
     ''' <summary>GravarAtendimentoAutomatico, for an action whose ticket closes at once in a category that asks for an evaluation, mails the evaluation to the sale's client from the action's responsible's account.</summary>
     <Fact>
     Public Sub AtendimentoAutomaticoEnviaAvaliacao()
         api.Executar("INSERT INTO Pessoas (Cod_pes, Nome_pes, Email_pes) VALUES (66040, 'Comprador 66040', 'cli66040@example.com')")
-        api.Executar("INSERT INTO Vendas (Empresa_ven, Obra_Ven, Num_Ven, Cliente_Ven) VALUES (66040, 'AU66', 66040, 66040)")
+        api.Executar("INSERT INTO Vendas (Empresa_ven, Obra_Ven, Num_Ven, Cliente_Ven) VALUES (6604, 'AU66', 66040, 66040)")
         api.Executar("INSERT INTO Usuarios (Login_usr, Nome_usr, RepresentaGrupo_usr, RepresentaDepartamento_usr) VALUES ('auto66', 'Automatico 66', 0, 0)")
-        api.CategoriaComFluxo("AT66040", 66040, "auto66", False)
-        api.Executar("INSERT INTO ConfigAtendimentoAutomatico (NumAcao_caa, CodigoCger_caa, NumCcm_caa, GerarAtdEncerrado_caa, DescrAtd_caa, UsrResp_caa) VALUES (66040, 'AT66040', 66040, 1, 'Boleto enviado 66040', 'auto66')")
+        api.CategoriaComFluxo("AT66040", 6604, "auto66", False)
+        api.Executar("INSERT INTO ConfigAtendimentoAutomatico (NumAcao_caa, CodigoCger_caa, NumCcm_caa, GerarAtdEncerrado_caa, DescrAtd_caa, UsrResp_caa) VALUES (6604, 'AT66040', 6604, 1, 'Boleto enviado 66040', 'auto66')")
         api.ContaDeEmail("auto66")
 
-        api.Postar("Atendimento/GravarAtendimentoAutomatico", "{""empresa"":""66040"",""obra"":""AU66"",""numero_venda"":""66040"",""acao_atendimento"":66040,""comentario"":""Segunda via 66040""}")
+        api.Postar("Atendimento/GravarAtendimentoAutomatico", "{""empresa"":""6604"",""obra"":""AU66"",""numero_venda"":""66040"",""acao_atendimento"":6604,""comentario"":""Segunda via 66040""}")
         Assert.Equal("Avaliação de atendimento", api.EmailRecebido("cli66040@example.com")?.Subject)
     End Sub
 End Class

@@ -236,7 +236,7 @@ Public Class TerrenoTests
     Public Sub TerrenoComFluxoEnviaEmailDoPasso()
         api.Permitir("VBTERRENO")
         api.Executar("INSERT INTO Usuarios (Login_usr, Nome_usr, Email_usr, RepresentaGrupo_usr, RepresentaDepartamento_usr) VALUES ('tr66060', 'Passo 66060', 'tr66060@example.com', 0, 0)")
-        api.CategoriaComFluxo("TR66060", 66060, "tr66060", True)
+        api.CategoriaComFluxo("TR66060", 6606, "tr66060", True)
         api.ContaDeEmail(ApiFixture.Usuario)
 
         api.ComEmailExterno(Sub() api.Postar("Terreno/GravarTerreno", "{""login_usuario"":""TESTES"",""cod_terreno"":""T66060"",""desc_terreno"":""Gleba 66060"",""descdetalhada_terreno"":""Perto do rio""," &
