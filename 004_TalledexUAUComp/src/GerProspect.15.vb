@@ -49,14 +49,14 @@ Partial Public Class GerProspect
 
                 RsProspect = RsProspectAcomp.ConsultarProspectPorChave(intNumProsp)
                 If Not RsProspect.DefaultView.EOF Then
-                    strMsg.Append(String.Concat("Prospect: ", RsCampos.DefaultView("NumProsp_ppa").Value, " - ", RsProspect.DefaultView("Nome_ppt").Value))
+                    strMsg.Append(String.Concat(New Object() {"Prospect: ", RsCampos.DefaultView("NumProsp_ppa").Value, " - ", RsProspect.DefaultView("Nome_ppt").Value}))
                     strMsg.AppendLine()
                 End If
 
 
-                strMsg.Append(String.Concat("Núm. acomp: ", RsCampos.DefaultView("Num_ppa").Value, "        Data do acompanhamento: ", RsCampos.DefaultView("DataAcomp_ppa").Value))
+                strMsg.Append(String.Concat(New Object() {"Núm. acomp: ", RsCampos.DefaultView("Num_ppa").Value, "        Data do acompanhamento: ", RsCampos.DefaultView("DataAcomp_ppa").Value}))
                 strMsg.AppendLine()
-                strMsg.Append(String.Concat("Usr. Cad: ", RsCampos.DefaultView("UsrCad_ppa").Value, "       Data Cad: ", RsCampos.DefaultView("DataCad_ppa").Value))
+                strMsg.Append(String.Concat(New Object() {"Usr. Cad: ", RsCampos.DefaultView("UsrCad_ppa").Value, "       Data Cad: ", RsCampos.DefaultView("DataCad_ppa").Value}))
                 strMsg.AppendLine()
 
 

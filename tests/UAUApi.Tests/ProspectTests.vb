@@ -1341,8 +1341,7 @@ Public Class ProspectTests
         api.Executar("INSERT INTO Usuarios (Login_usr, Nome_usr, Email_usr) VALUES ('cad66', 'Cadastro 66', 'cad66@example.com')")
         api.Executar("INSERT INTO ProspectAcomp (NumProsp_ppa, NumGrlc_ppa, NumPgr_ppa, NumRlc_ppa, Num_ppa, Obs_ppa, UsrCad_ppa, DataCad_ppa, DataAcomp_ppa) VALUES (66020, 66020, 1, 1, 1, 'Ligou 66020', 'cad66', '2024-03-01', '2024-03-01')")
 
-        Dim r = api.Cliente.PostAsync("api/v1/Prospect/EnviarEmailInternoExternoComentAcomp", New StringContent("{""num_prosp"":66020,""num_grlc"":66020,""num_pgr"":1,""num_rlc"":1,""num_acomp"":1,""login"":""com66""}", Text.Encoding.UTF8, "application/json")).Result
-        Assert.True(r.IsSuccessStatusCode, api.Cliente.PostAsync("api/v1/CacheView/ViewErrorLog", New StringContent("{}", Text.Encoding.UTF8, "application/json")).Result.Content.ReadAsStringAsync().Result)
+        api.Postar("Prospect/EnviarEmailInternoExternoComentAcomp", "{""num_prosp"":66020,""num_grlc"":66020,""num_pgr"":1,""num_rlc"":1,""num_acomp"":1,""login"":""com66""}")
         Dim email = api.EmailRecebido("cad66@example.com")
         Assert.Equal("Mensagem Externa do Uau!", email?.Subject)
         Assert.Contains("Ligou 66020", email.HtmlBody)
