@@ -649,4 +649,22 @@ Public Class AtendimentoTests
         api.Postar("Atendimento/GravarAtendimentoAutomatico", "{""empresa"":""6604"",""obra"":""AU66"",""numero_venda"":""66040"",""acao_atendimento"":6604,""comentario"":""Segunda via 66040""}")
         Assert.Equal("Avaliação de atendimento", api.EmailRecebido("cli66040@example.com")?.Subject)
     End Sub
+
+    ''' <summary>GravarAtendimentoAuto opens the slip's ticket (action 1) under the signed-in user for the sale the slip is of; configured to close at once in a category that asks for an evaluation, it mails the evaluation to the sale's client from the action's responsible's account.</summary>
+    <Fact>
+    Public Sub AtendimentoDoBoletoEnviaAvaliacao()
+        api.Executar("INSERT INTO Pessoas (Cod_pes, Nome_pes, Email_pes) VALUES (66070, 'Cliente 66070', 'cli66070@example.com')")
+        api.Executar("INSERT INTO Vendas (Empresa_ven, Obra_Ven, Num_Ven, Cliente_Ven) VALUES (6607, 'BO66', 66070, 66070)")
+        api.Executar("INSERT INTO Boleto (SeuNum_Bol, Banco_Bol, NumArq_Bol, NossoNum_Bol, DataVenc_bol, ValDoc_Bol) VALUES (66070, 66, 1, '66070', '2026-07-10', 500)")
+        api.Executar("INSERT INTO ContasReceber (Empresa_prc, Obra_Prc, NumVend_prc, NumParc_Prc, Tipo_Prc, NumParcGer_Prc, Cliente_Prc, Data_Prc) VALUES (6607, 'BO66', 66070, 1, 'P', 1, 66070, '2026-07-10')")
+        api.Executar("INSERT INTO RecebAuto (SeuNum_Rea, Banco_Rea, NumParcPrc_Rea, TipoPrc_Rea, NumParcGerPrc_Rea, Empresa_rea, ObraPrc_Rea, NumVendPrc_Rea) VALUES (66070, 66, 1, 'P', 1, 6607, 'BO66', 66070)")
+        api.Executar("INSERT INTO Usuarios (Login_usr, Nome_usr, RepresentaGrupo_usr, RepresentaDepartamento_usr) VALUES ('bol66', 'Boleto 66070', 0, 0)")
+        api.CategoriaComFluxo("AT66070", 6607, "bol66", False)
+        api.Executar("INSERT INTO ConfigAtendimentoAutomatico (NumAcao_caa, CodigoCger_caa, NumCcm_caa, GerarAtdEncerrado_caa, DescrAtd_caa, UsrResp_caa) VALUES (1, 'AT66070', 6607, 1, 'Boleto gerado 66070', 'bol66')")
+        api.ContaDeEmail("bol66")
+
+        api.Postar("Atendimento/GravarAtendimentoAuto", "{""tipo_bol"":0,""banco"":""66"",""seu_numero"":""66070""}")
+        Assert.Equal(1L, CLng(api.Executar("SELECT COUNT(*) FROM Atendimento WHERE CodPes_atd = 66070 AND UsrCad_atd = 'TESTES' AND Status_atd = 1")))
+        Assert.Equal("Avaliação de atendimento", api.EmailRecebido("cli66070@example.com")?.Subject)
+    End Sub
 End Class

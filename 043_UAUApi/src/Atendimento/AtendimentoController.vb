@@ -62,7 +62,7 @@ Namespace Atendimento
             Try
 
                 GerAtendimentoAuto.ConsultaEmpObraNumVendaPorChaveBol(request.banco, request.seu_numero, vEmp, vObra, vNumVen)
-                dadosComplementares.usuarioLogado = ""
+                dadosComplementares.usuarioLogado = AutenticadorHandler.UsuarioAutenticado()
                 dadosComplementares.Coment = vComent
                 dadosComplementares.Emp = vEmp
                 dadosComplementares.Obra = vObra
