@@ -202,4 +202,36 @@ Public Class IntegracaoSPCTests
         Assert.Equal({21110}, parcelas(True))
         Assert.Equal({21110, 21111}, parcelas(False).OrderBy(Function(n) n))
     End Sub
+
+    ''' <summary>
+    ''' An installment whose remittance fails on the bureau's connection (its server takes the connection and drops it) is
+    ''' answered with the connection error, and the error goes by mail to the sending user's address, from the corporate
+    ''' account whose sender address is that user's login (the code picks the account by the login).
+    ''' </summary>
+    <Fact>
+    Public Sub RemessaSPCComErroDeConexaoEnviaEmail()
+        Dim servidor As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
+        servidor.Start()
+        Dim queda = Task.Run(Sub()
+                                 Using conexao = servidor.AcceptSocket()
+                                     conexao.LingerState = New Net.Sockets.LingerOption(True, 0)
+                                 End Using
+                             End Sub)
+        api.Executar("INSERT INTO Usuarios (Login_usr, Nome_usr, Email_usr) VALUES ('sp@x.com', 'Envio SPC 66', 'spc66@example.com')")
+        api.ContaDeEmail("sp@x.com")
+        api.Executar("INSERT INTO Empresas (Codigo_emp, Desc_emp) VALUES (6608, 'SPC 6608')")
+        api.Executar("INSERT INTO Integracao (Num_int, Nome_int, Ativo_int) VALUES (6608, 'SPCBoaVista', 1)")
+        api.Executar("INSERT INTO IntegracaoConfig (NumInt_intc, Configuracao_intc, Valor_intc, Ativo_intc) VALUES (6608, '6608', " &
+            $"'{{""IdEmpresa"":6608,""Ip"":""127.0.0.1"",""Porta"":""{CType(servidor.LocalEndpoint, Net.IPEndPoint).Port}"",""Sistema"":0,""Solicitante"":""S66"",""CodAcesso"":""6608""}}', 1)")
+        api.Executar("INSERT INTO Pessoas (Cod_pes, Nome_pes, Tipo_pes, Cpf_pes, Dtnasc_pes) VALUES (66080, 'Titular 66080', 0, '86288366757', '1980-05-10')")
+        api.Executar("INSERT INTO PesEndereco (CodPes_pend, Tipo_pend, Endereco_pend, Bairro_pend, Cidade_pend, UF_pend, CEP_pend) VALUES (66080, 0, 'Rua 66080', 'Centro', 'Goiania', 'GO', '74000000')")
+
+        Dim texto = api.Postar("IntegracaoSPC/EnviarRemessaSPC", "{""acao"":""I"",""usuario_logado"":""sp@x.com"",""listaparcelastitular_selecionadas"":[" &
+            "{""Empresa"":6608,""Obra"":""S6608"",""NumVen"":66080,""TipoPar"":""P"",""numParc"":1,""NumParcGer"":1,""ValParc"":1000,""CodPes"":66080,""DataVenc"":""2024-01-10""}]}")
+        queda.Wait()
+        servidor.Stop()
+        Dim email = api.EmailRecebido("spc66@example.com")
+        Assert.Matches("^Erro no envio do registro \d+ ao SPC\.$", email?.Subject)
+        Assert.Contains("ERRO DE CONEX", email.HtmlBody)
+    End Sub
 End Class
