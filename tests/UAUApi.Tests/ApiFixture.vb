@@ -145,6 +145,13 @@ Public Class ApiFixture
         Return Nothing
     End Function
 
+    ''' <summary>Asserts that the address got a mail of the program's default external subject holding the text.</summary>
+    Public Sub AssertEmailExterno(destinatario As String, texto As String)
+        Dim email = EmailRecebido(destinatario)
+        Assert.Equal("Mensagem Externa do Uau!", email?.Subject)
+        Assert.Contains(texto, email.HtmlBody)
+    End Sub
+
     ''' <summary>Runs the calls with ConfGeral wEnviaEmailExterno "Sim" (pendencies' and tickets' notices also go by mail), then takes it away.</summary>
     Public Sub ComEmailExterno(chamadas As Action)
         Executar("INSERT INTO ConfigGerais (Item_cfg, Configuracao_cfg, Valor_cfg) VALUES ('ConfGeral', 'wEnviaEmailExterno', 'Sim')")

@@ -568,9 +568,7 @@ Public Class AtendimentoTests
 
         api.Postar("Atendimento/GerarPendencia", "{""usuariouau_destino"":""pm66001"",""data_prevista"":""2026-05-20T00:00:00"",""data_aviso"":""2026-05-18T00:00:00""," &
             """hora_aviso"":""2026-05-18T08:30:00"",""mensagem"":""Conferir medicao 66001"",""geraremail_interno"":true,""gerar_email_externo"":true}")
-        Dim email = api.EmailRecebido("pm66001@example.com")
-        Assert.Equal("Mensagem Externa do Uau!", email?.Subject)
-        Assert.Contains("Conferir medicao 66001", email.HtmlBody)
+        api.AssertEmailExterno("pm66001@example.com", "Conferir medicao 66001")
     End Sub
 
     ''' <summary>ManterPendencia with mail and external mail asked mails the new pendency to its responsible, from the account of the user the call names.</summary>
@@ -582,9 +580,7 @@ Public Class AtendimentoTests
         Assert.Equal("true", api.Postar("Atendimento/ManterPendencia", "{""pend_info"":{""quemr_pen"":""pm66002"",""qdol_pen"":""2026-06-01T08:00:00"",""num_pen"":0,""desc_pen"":""Vistoria 66002""," &
             """queml_pen"":""lanc66"",""dtprev_pen"":""2026-06-09T00:00:00"",""status_pen"":0,""comemail_pen"":1,""numdoc_pen"":"""",""empresa_pen"":1,""dtaviso_pen"":""2026-06-08T00:00:00"",""hraviso_pen"":""2026-06-08T09:00:00""}," &
             """chave_vinculo"":"""",""gera_email"":true,""gera_aviso"":false,""usuario_logado"":""lanc66"",""email_externo"":true}"))
-        Dim email = api.EmailRecebido("pm66002@example.com")
-        Assert.Equal("Mensagem Externa do Uau!", email?.Subject)
-        Assert.Contains("Vistoria 66002", email.HtmlBody)
+        api.AssertEmailExterno("pm66002@example.com", "Vistoria 66002")
     End Sub
 
     ''' <summary>AlterarResponsPend, with external mail on (ConfGeral wEnviaEmailExterno), mails the moved pendency to its new responsible, from the old one's account.</summary>
@@ -597,9 +593,7 @@ Public Class AtendimentoTests
         api.Executar("INSERT INTO PassoWorkflowPend (NumVtwf_pwfp, NumPasso_pwfp, UsrResp_pwfp, QuemRPen_pwfp, QdoLPen_pwfp, NumPen_pwfp) VALUES (66003, 1, 'pm66003', 'pm66003', '2026-04-01 09:00:00', 1)")
 
         api.ComEmailExterno(Sub() Assert.Equal("true", api.Postar("Atendimento/AlterarResponsPend", "{""num_pend"":1,""quem_r"":""pm66003"",""qdo_l"":""2026-04-01T09:00:00"",""novo_resp"":""pm66004""}")))
-        Dim email = api.EmailRecebido("pm66004@example.com")
-        Assert.Equal("Mensagem Externa do Uau!", email?.Subject)
-        Assert.Contains("Vistoria 66003", email.HtmlBody)
+        api.AssertEmailExterno("pm66004@example.com", "Vistoria 66003")
     End Sub
 
     ''' <summary>GerenciaManutencaoPendencia, resolving a pendency with mail and external mail on, mails its conclusion to whoever launched it, from the responsible's account.</summary>
@@ -615,9 +609,7 @@ Public Class AtendimentoTests
             """qdor_pen"":""2026-08-05T16:00:00"",""dtprev_pen"":""2026-08-07T00:00:00"",""status_pen"":1,""comemail_pen"":1,""numdoc_pen"":"""",""empresa_pen"":1,""dtaviso_pen"":""2026-08-03T00:00:00"",""hraviso_pen"":""1900-01-01T08:00:00""}," &
             """pendobs_info"":{""num_pdo"":1,""quemrpen_pdo"":""pm66005"",""qdolpen_pdo"":""2026-08-03T08:00:00"",""numpen_pdo"":1,""usrcad_pdo"":""pm66005"",""obs_pdo"":""Vidro 66005 trocado"",""datacad_pdo"":""2026-08-05T16:00:00"",""visiveluauweb_pdo"":0,""tipo_pdo"":0}," &
             """pendpasso_info"":{""quemrpen_ppwpr"":""pm66005"",""qdolpen_ppwpr"":""2026-08-03T08:00:00"",""numpen_ppwpr"":1}}"))
-        Dim email = api.EmailRecebido("lanc66b@example.com")
-        Assert.Equal("Mensagem Externa do Uau!", email?.Subject)
-        Assert.Contains("Vidro 66005 trocado", email.HtmlBody)
+        api.AssertEmailExterno("lanc66b@example.com", "Vidro 66005 trocado")
     End Sub
 
     ''' <summary>GravarAtendimento, with external mail on, mails the pendency of its workflow's step (a step with mail) to the step's responsible, from the ticket's responsible's account.</summary>
@@ -631,9 +623,7 @@ Public Class AtendimentoTests
 
         api.ComEmailExterno(Sub() api.Postar("Atendimento/GravarAtendimento", "{""atendimento"":{""codcateg_atd"":""AT66030"",""descr_atd"":""Porta empenada 66030"",""usrrespon_atd"":""wf66030"",""usrcad_atd"":""wf66030""," &
             """numccm_atd"":6603,""codpes_atd"":66030,""retoraten_atd"":0,""datacad_atd"":""2026-07-01T10:00:00""}}"))
-        Dim email = api.EmailRecebido("wf66030@example.com")
-        Assert.Equal("Mensagem Externa do Uau!", email?.Subject)
-        Assert.Contains("Passo 6603", email.HtmlBody)
+        api.AssertEmailExterno("wf66030@example.com", "Passo 6603")
     End Sub
 
     ''' <summary>GravarAtendimentoAutomatico, for an action whose ticket closes at once in a category that asks for an evaluation, mails the evaluation to the sale's client from the action's responsible's account.</summary>

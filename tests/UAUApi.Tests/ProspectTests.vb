@@ -1342,8 +1342,6 @@ Public Class ProspectTests
         api.Executar("INSERT INTO ProspectAcomp (NumProsp_ppa, NumGrlc_ppa, NumPgr_ppa, NumRlc_ppa, Num_ppa, Obs_ppa, UsrCad_ppa, DataCad_ppa, DataAcomp_ppa) VALUES (66020, 66020, 1, 1, 1, 'Ligou 66020', 'cad66', '2024-03-01', '2024-03-01')")
 
         api.Postar("Prospect/EnviarEmailInternoExternoComentAcomp", "{""num_prosp"":66020,""num_grlc"":66020,""num_pgr"":1,""num_rlc"":1,""num_acomp"":1,""login"":""com66""}")
-        Dim email = api.EmailRecebido("cad66@example.com")
-        Assert.Equal("Mensagem Externa do Uau!", email?.Subject)
-        Assert.Contains("Ligou 66020", email.HtmlBody)
+        api.AssertEmailExterno("cad66@example.com", "Ligou 66020")
     End Sub
 End Class

@@ -241,8 +241,6 @@ Public Class TerrenoTests
 
         api.ComEmailExterno(Sub() api.Postar("Terreno/GravarTerreno", "{""login_usuario"":""TESTES"",""cod_terreno"":""T66060"",""desc_terreno"":""Gleba 66060"",""descdetalhada_terreno"":""Perto do rio""," &
             """area_total"":1000,""codigo_categ"":""TR66060"",""coordenadas"":[]}"))
-        Dim email = api.EmailRecebido("tr66060@example.com")
-        Assert.Equal("Mensagem Externa do Uau!", email?.Subject)
-        Assert.Contains("T66060", email.HtmlBody)
+        api.AssertEmailExterno("tr66060@example.com", "T66060")
     End Sub
 End Class
