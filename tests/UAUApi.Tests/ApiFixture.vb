@@ -16,6 +16,7 @@ Public Class ApiFixture
     Private ReadOnly servidor As Process
     Private ReadOnly banco As Process
     Private ReadOnly pasta As String
+    Private correio As Process
     Public ReadOnly Property Cliente As HttpClient
     Public ReadOnly Property Site As String
     Public ReadOnly Property ConexaoBanco As String
@@ -136,6 +137,70 @@ Public Class ApiFixture
         Return processo
     End Function
 
+    ''' <summary>
+    ''' Gives the login a mail account (UsuarioEmail, "SMTP Padrão") and a corporate account of the same name
+    ''' (EmailCorporativo) on the mail server the tests start on first use: MailDev (npm, installed by .ci/run), which asks
+    ''' the account's login and password and keeps each message as a .eml file in the run's folder "correio".
+    ''' </summary>
+    Public Sub ContaDeEmail(login As String)
+        Dim senha = FabricaServicos.CriarInstanciaObjeto(Of IUAUCriptografia)().AlgorithmAes.Encriptografar("senha-smtp")
+        If correio Is Nothing Then
+            Dim porta = PortaLivre()
+            correio = Process.Start(New ProcessStartInfo("maildev", $"--smtp {porta} --ip 127.0.0.1 --disable-web --silent " &
+                $"--incoming-user smtp --incoming-pass senha-smtp --mail-directory ""{Path.Combine(pasta, "correio")}""") With {.UseShellExecute = False})
+            Aguardar(porta, "MailDev")
+            Executar($"INSERT INTO ConfiguracaoEmail (ServidorSmtp_ConfEm, PortaSMTP_ConfEm, UsarSSL_confEm) VALUES ('127.0.0.1', '{porta}', 0)")
+        End If
+        Executar("INSERT INTO UsuarioEmail (ServidorSmtp_UsrEmail, Usr_UsrEmail, UsuarioSMTP_UsrEmail, SenhaSMTP_UsrEmail, TipoEnvio_UsrEmail, Remetente_UsrEmail) " &
+                 $"SELECT '127.0.0.1', '{login}', 'smtp', '{senha}', 'SMTP Padrão', '{login}@example.com' WHERE NOT EXISTS (SELECT 1 FROM UsuarioEmail WHERE Usr_UsrEmail = '{login}')")
+        Executar("INSERT INTO EmailCorporativo (EmailRemetente_EmailCorp, ServidorSMTP_EmailCorp, NomeRemetente_EmailCorp, UsuarioSMTP_EmailCorp, SenhaSMTP_EmailCorp, TipoEnvio_EmailCorp) " &
+                 $"SELECT '{login}', '127.0.0.1', '{login}', 'smtp', '{senha}', 'SMTP Padrão' WHERE NOT EXISTS (SELECT 1 FROM EmailCorporativo WHERE EmailRemetente_EmailCorp = '{login}')")
+    End Sub
+
+    ''' <summary>The message the mail server got for the address, waiting a little for it; Nothing when none came.</summary>
+    Public Function EmailRecebido(destinatario As String) As MimeKit.MimeMessage
+        For tentativa = 1 To 20
+            For Each arquivo In If(Directory.Exists(Path.Combine(pasta, "correio")), Directory.GetFiles(Path.Combine(pasta, "correio"), "*.eml"), {})
+                Dim mensagem = MimeKit.MimeMessage.Load(arquivo)
+                If mensagem.To.Mailboxes.Concat(mensagem.Cc.Mailboxes).Any(Function(m) m.Address = destinatario) Then Return mensagem
+            Next
+            Thread.Sleep(250)
+        Next
+        Return Nothing
+    End Function
+
+    ''' <summary>Asserts that the address got a mail of the program's default external subject holding the text.</summary>
+    Public Sub AssertEmailExterno(destinatario As String, texto As String)
+        Dim email = EmailRecebido(destinatario)
+        Assert.Equal("Mensagem Externa do Uau!", email?.Subject)
+        Assert.Contains(texto, email.HtmlBody)
+    End Sub
+
+    ''' <summary>Runs the calls with ConfGeral wEnviaEmailExterno "Sim" (pendencies' and tickets' notices also go by mail), then takes it away.</summary>
+    Public Sub ComEmailExterno(chamadas As Action)
+        Executar("INSERT INTO ConfigGerais (Item_cfg, Configuracao_cfg, Valor_cfg) VALUES ('ConfGeral', 'wEnviaEmailExterno', 'Sim')")
+        Try
+            chamadas()
+        Finally
+            Executar("DELETE FROM ConfigGerais WHERE Item_cfg = 'ConfGeral' AND Configuracao_cfg = 'wEnviaEmailExterno'")
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' A comment category whose workflow (link number vinculo) has one step for the responsible, with mail or not, and
+    ''' that asks for the client's evaluation when the ticket closes.
+    ''' </summary>
+    Public Sub CategoriaComFluxo(categoria As String, vinculo As Integer, responsavel As String, comEmail As Boolean)
+        Executar($"INSERT INTO CategoriasDeComentario (Codigo_cger, Desc_cger, NumVcwf_CGer, GerarAvaliacao_cger) VALUES ('{categoria}', 'Categoria {vinculo}', {vinculo}, 1)")
+        Executar($"INSERT INTO VinculoCategoriaWorkFlow (Num_vcwf, Tipo_vcwf) VALUES ({vinculo}, 0)")
+        Executar($"INSERT INTO WorkFlow (NumVcwf_Wkf, NumWorkflow_wkf, DataCad_wkf, UsrCad_wkf, Prazo_wkf) VALUES ({vinculo}, 1, '2026-01-01', '{responsavel}', 1)")
+        Executar("INSERT INTO PassoWorkflow (NumVcwf_pwf, NumWorkflow_pwf, NumPasso_pwf, UsrResp_pwf, Obs_pwf, ComEmail_pwf, TempoTermino_pwf, UsrCad_pwf, DataCad_pwf, Decisao_pwf, VisivelUAUweb_pwf, MultiplaResposta_pwf) " &
+                 $"VALUES ({vinculo}, 1, 1, '{responsavel}', 'Passo {vinculo}', {If(comEmail, 1, 0)}, 1, '{responsavel}', '2026-01-01', 0, 0, 0)")
+        Executar($"INSERT INTO PassoWorkFlowSeq (NumPasso_pwfs, NumWorkflow_pwfs, NumVcwf_pwfs, Num_pwfs, NumSeq_pwfs, Caminho_pwfs) VALUES (1, 1, {vinculo}, 1, NULL, 0)")
+        Executar("INSERT INTO ConfigAvaliacaoAtendimento (Num_caa, UsrAlt_caa, Mensagem_caa, AtInat_caa, DataAlt_caa) SELECT 1, 'TESTES', '{\rtf1\ansi Atendimento $#Atendimento#$ encerrado.\par}', 0, '2026-01-01' " &
+                 "WHERE NOT EXISTS (SELECT 1 FROM ConfigAvaliacaoAtendimento)")
+    End Sub
+
     Friend Shared Function PortaLivre() As Integer
         Dim listener As New TcpListener(IPAddress.Loopback, 0)
         listener.Start()
@@ -174,7 +239,7 @@ Public Class ApiFixture
 
     Public Sub Dispose() Implements IDisposable.Dispose
         Cliente.Dispose()
-        For Each processo In {servidor, banco}
+        For Each processo In {servidor, banco, correio}.Where(Function(p) p IsNot Nothing)
             If Not processo.HasExited Then processo.Kill()
             processo.WaitForExit(10000)
         Next

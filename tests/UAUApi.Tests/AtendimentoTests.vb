@@ -213,7 +213,7 @@ Public Class AtendimentoTests
         Assert.Equal(1L, CLng(api.Executar("SELECT COUNT(*) FROM Atendimento WHERE CodPes_atd = 14002")))
     End Sub
 
-    ''' <summary>GerarAtendimentoPorChatOnlineCliente sends the evaluation mail of the ticket it has just closed, from the attendant's mail account: with no account set up for the attendant, the answer tells of it.</summary>
+    ''' <summary>GerarAtendimentoPorChatOnlineCliente sends the evaluation mail of the ticket it has just closed, from the attendant's mail account, to the client's address.</summary>
     <Fact>
     Public Sub AtendimentoPorChatEnviaAvaliacao()
         api.Executar("INSERT INTO Pessoas (Cod_pes, Nome_pes, Cpf_pes, Status_pes, Email_pes) VALUES (20260, 'Cliente Chat 20260', '20260202649', 0, 'cliente20260@example.com')")
@@ -230,8 +230,11 @@ Public Class AtendimentoTests
         Dim pedido = "{""dados_atendimento"":{""CPF"":""202.602.026-49"",""NomeCliente"":""Cliente Chat 20260"",""CodCategoria"":""AT20260"",""DescAtendimento"":""Duvida 20260"",""DescChat"":""Respondida""," &
             """UsrAtendente"":""cht20260"",""CanalComunicacao"":""20260"",""Email"":"""",""CodAtd"":""0""}}"
 
-        Dim resposta = api.Cliente.PostAsync("api/v1/Atendimento/GerarAtendimentoPorChatOnlineCliente", New StringContent(pedido, Text.Encoding.UTF8, "application/json")).Result
-        Assert.Contains("conta usuario/email  cht20260", resposta.Content.ReadAsStringAsync().Result)
+        api.ContaDeEmail("cht20260")
+
+        Dim resposta = JObject.Parse(api.Postar("Atendimento/GerarAtendimentoPorChatOnlineCliente", pedido))
+        Assert.True(resposta.Value(Of Boolean)("_Sucesso"), resposta.ToString())
+        Assert.Equal("Avaliação de atendimento", api.EmailRecebido("cliente20260@example.com")?.Subject)
         Assert.Equal(1L, CLng(api.Executar("SELECT COUNT(*) FROM Atendimento WHERE CodPes_atd = 20260 AND Status_atd = 1")))
     End Sub
 
@@ -554,5 +557,104 @@ Public Class AtendimentoTests
         Dim num = api.Executar("SELECT NumPen_pwfp FROM PassoWorkflowPend WHERE NumVtwf_pwfp = 16500 AND NumPasso_pwfp = 2 AND QuemRPen_pwfp = 'wf165b'")
         Assert.Equal(0L, CLng(api.Executar($"SELECT Status_pen FROM Pendencia WHERE QuemR_Pen = 'wf165b' AND Num_pen = {num} AND Desc_pen = 'IDENTIFICADOR: 16500 Orcar'")))
         Assert.Equal("Orcar de novo", api.Executar($"SELECT Obs_pdo FROM PendenciaObs WHERE QuemRPen_pdo = 'wf165b' AND NumPen_pdo = {num} AND Tipo_pdo = 3"))
+    End Sub
+
+    ''' <summary>GerarPendencia with the external mail asked mails the new pendency to its responsible's address, from the signed-in user's account.</summary>
+    <Fact>
+    Public Sub GeraPendenciaEnviaEmailAoResponsavel()
+        api.Permitir("GEPENDEN")
+        api.ContaDeEmail(ApiFixture.Usuario)
+        api.Executar("INSERT INTO Usuarios (Login_usr, Nome_usr, Email_usr, Status_usr, RepresentaGrupo_usr, RepresentaDepartamento_usr) VALUES ('pm66001', 'Destino 66001', 'pm66001@example.com', 0, 0, 0)")
+
+        api.Postar("Atendimento/GerarPendencia", "{""usuariouau_destino"":""pm66001"",""data_prevista"":""2026-05-20T00:00:00"",""data_aviso"":""2026-05-18T00:00:00""," &
+            """hora_aviso"":""2026-05-18T08:30:00"",""mensagem"":""Conferir medicao 66001"",""geraremail_interno"":true,""gerar_email_externo"":true}")
+        api.AssertEmailExterno("pm66001@example.com", "Conferir medicao 66001")
+    End Sub
+
+    ''' <summary>ManterPendencia with mail and external mail asked mails the new pendency to its responsible, from the account of the user the call names.</summary>
+    <Fact>
+    Public Sub MantemPendenciaEnviaEmailAoResponsavel()
+        api.ContaDeEmail("lanc66")
+        api.Executar("INSERT INTO Usuarios (Login_usr, Nome_usr, Email_usr, RepresentaGrupo_usr, RepresentaDepartamento_usr) VALUES ('pm66002', 'Destino 66002', 'pm66002@example.com', 0, 0)")
+
+        Assert.Equal("true", api.Postar("Atendimento/ManterPendencia", "{""pend_info"":{""quemr_pen"":""pm66002"",""qdol_pen"":""2026-06-01T08:00:00"",""num_pen"":0,""desc_pen"":""Vistoria 66002""," &
+            """queml_pen"":""lanc66"",""dtprev_pen"":""2026-06-09T00:00:00"",""status_pen"":0,""comemail_pen"":1,""numdoc_pen"":"""",""empresa_pen"":1,""dtaviso_pen"":""2026-06-08T00:00:00"",""hraviso_pen"":""2026-06-08T09:00:00""}," &
+            """chave_vinculo"":"""",""gera_email"":true,""gera_aviso"":false,""usuario_logado"":""lanc66"",""email_externo"":true}"))
+        api.AssertEmailExterno("pm66002@example.com", "Vistoria 66002")
+    End Sub
+
+    ''' <summary>AlterarResponsPend, with external mail on (ConfGeral wEnviaEmailExterno), mails the moved pendency to its new responsible, from the old one's account.</summary>
+    <Fact>
+    Public Sub TransfereAPendenciaEnviaEmail()
+        api.ContaDeEmail("pm66003")
+        api.Executar("INSERT INTO Usuarios (Login_usr, Nome_usr, Email_usr, RepresentaGrupo_usr, RepresentaDepartamento_usr) VALUES ('pm66004', 'Novo 66004', 'pm66004@example.com', 0, 0)")
+        api.Executar("INSERT INTO Pendencia (QuemR_Pen, QdoL_pen, Num_pen, Desc_pen, QuemL_pen, DtPrev_pen, Status_pen, ComEmail_pen, NumDoc_pen, Empresa_pen) " &
+            "VALUES ('pm66003', '2026-04-01 09:00:00', 1, 'Vistoria 66003', 'lanc66', '2026-04-10', 0, 1, '', 1)")
+        api.Executar("INSERT INTO PassoWorkflowPend (NumVtwf_pwfp, NumPasso_pwfp, UsrResp_pwfp, QuemRPen_pwfp, QdoLPen_pwfp, NumPen_pwfp) VALUES (66003, 1, 'pm66003', 'pm66003', '2026-04-01 09:00:00', 1)")
+
+        api.ComEmailExterno(Sub() Assert.Equal("true", api.Postar("Atendimento/AlterarResponsPend", "{""num_pend"":1,""quem_r"":""pm66003"",""qdo_l"":""2026-04-01T09:00:00"",""novo_resp"":""pm66004""}")))
+        api.AssertEmailExterno("pm66004@example.com", "Vistoria 66003")
+    End Sub
+
+    ''' <summary>GerenciaManutencaoPendencia, resolving a pendency with mail and external mail on, mails its conclusion to whoever launched it, from the responsible's account.</summary>
+    <Fact>
+    Public Sub ResolvePendenciaEnviaEmailAQuemLancou()
+        api.ContaDeEmail("pm66005")
+        api.Executar("INSERT INTO Usuarios (Login_usr, Nome_usr, Email_usr, RepresentaGrupo_usr, RepresentaDepartamento_usr) VALUES ('pm66005', 'Resolve 66005', '', 0, 0), ('lanc66b', 'Lanca 66', 'lanc66b@example.com', 0, 0)")
+        api.Executar("INSERT INTO UsrProg (User_up, Prog_up, Atrib_up) VALUES ('pm66005', 'GEPENDEN', 126)")
+        api.Executar("INSERT INTO Pendencia (QuemR_Pen, QdoL_pen, Num_pen, Desc_pen, QuemL_pen, DtPrev_pen, Status_pen, ComEmail_pen, NumDoc_pen, Empresa_pen) " &
+            "VALUES ('pm66005', '2026-08-03 08:00:00', 1, 'Trocar vidro 66005', 'lanc66b', '2026-08-07', 0, 1, '', 1)")
+
+        api.ComEmailExterno(Sub() api.Postar("Atendimento/GerenciaManutencaoPendencia", "{""pend_info"":{""quemr_pen"":""pm66005"",""qdol_pen"":""2026-08-03T08:00:00"",""num_pen"":1,""desc_pen"":""Trocar vidro 66005"",""queml_pen"":""lanc66b""," &
+            """qdor_pen"":""2026-08-05T16:00:00"",""dtprev_pen"":""2026-08-07T00:00:00"",""status_pen"":1,""comemail_pen"":1,""numdoc_pen"":"""",""empresa_pen"":1,""dtaviso_pen"":""2026-08-03T00:00:00"",""hraviso_pen"":""1900-01-01T08:00:00""}," &
+            """pendobs_info"":{""num_pdo"":1,""quemrpen_pdo"":""pm66005"",""qdolpen_pdo"":""2026-08-03T08:00:00"",""numpen_pdo"":1,""usrcad_pdo"":""pm66005"",""obs_pdo"":""Vidro 66005 trocado"",""datacad_pdo"":""2026-08-05T16:00:00"",""visiveluauweb_pdo"":0,""tipo_pdo"":0}," &
+            """pendpasso_info"":{""quemrpen_ppwpr"":""pm66005"",""qdolpen_ppwpr"":""2026-08-03T08:00:00"",""numpen_ppwpr"":1}}"))
+        api.AssertEmailExterno("lanc66b@example.com", "Vidro 66005 trocado")
+    End Sub
+
+    ''' <summary>GravarAtendimento, with external mail on, mails the pendency of its workflow's step (a step with mail) to the step's responsible, from the ticket's responsible's account.</summary>
+    <Fact>
+    Public Sub GravaAtendimentoEnviaEmailDoPasso()
+        api.Executar("INSERT INTO Pessoas (Cod_pes, Nome_pes) VALUES (66030, 'Cliente 66030')")
+        api.Executar("INSERT INTO Usuarios (Login_usr, Nome_usr, Email_usr, RepresentaGrupo_usr, RepresentaDepartamento_usr) VALUES ('wf66030', 'Passo 66030', 'wf66030@example.com', 0, 0)")
+        api.CategoriaComFluxo("AT66030", 6603, "wf66030", True)
+        api.Executar("INSERT INTO CanalComunicacao (Num_Ccm, Descr_Ccm, UsrCad_Ccm, DataCad_Ccm, AtInat_Ccm) VALUES (6603, 'Telefone 6603', 'wf66030', '2026-01-01', 0)")
+        api.ContaDeEmail("wf66030")
+
+        api.ComEmailExterno(Sub() api.Postar("Atendimento/GravarAtendimento", "{""atendimento"":{""codcateg_atd"":""AT66030"",""descr_atd"":""Porta empenada 66030"",""usrrespon_atd"":""wf66030"",""usrcad_atd"":""wf66030""," &
+            """numccm_atd"":6603,""codpes_atd"":66030,""retoraten_atd"":0,""datacad_atd"":""2026-07-01T10:00:00""}}"))
+        api.AssertEmailExterno("wf66030@example.com", "Passo 6603")
+    End Sub
+
+    ''' <summary>GravarAtendimentoAutomatico, for an action whose ticket closes at once in a category that asks for an evaluation, mails the evaluation to the sale's client from the action's responsible's account.</summary>
+    <Fact>
+    Public Sub AtendimentoAutomaticoEnviaAvaliacao()
+        api.Executar("INSERT INTO Pessoas (Cod_pes, Nome_pes, Email_pes) VALUES (66040, 'Comprador 66040', 'cli66040@example.com')")
+        api.Executar("INSERT INTO Vendas (Empresa_ven, Obra_Ven, Num_Ven, Cliente_Ven) VALUES (6604, 'AU66', 66040, 66040)")
+        api.Executar("INSERT INTO Usuarios (Login_usr, Nome_usr, RepresentaGrupo_usr, RepresentaDepartamento_usr) VALUES ('auto66', 'Automatico 66', 0, 0)")
+        api.CategoriaComFluxo("AT66040", 6604, "auto66", False)
+        api.Executar("INSERT INTO ConfigAtendimentoAutomatico (NumAcao_caa, CodigoCger_caa, NumCcm_caa, GerarAtdEncerrado_caa, DescrAtd_caa, UsrResp_caa) VALUES (6604, 'AT66040', 6604, 1, 'Boleto enviado 66040', 'auto66')")
+        api.ContaDeEmail("auto66")
+
+        api.Postar("Atendimento/GravarAtendimentoAutomatico", "{""empresa"":""6604"",""obra"":""AU66"",""numero_venda"":""66040"",""acao_atendimento"":6604,""comentario"":""Segunda via 66040""}")
+        Assert.Equal("Avaliação de atendimento", api.EmailRecebido("cli66040@example.com")?.Subject)
+    End Sub
+
+    ''' <summary>GravarAtendimentoAuto opens the slip's ticket (action 1) under the signed-in user for the sale the slip is of; configured to close at once in a category that asks for an evaluation, it mails the evaluation to the sale's client from the action's responsible's account.</summary>
+    <Fact>
+    Public Sub AtendimentoDoBoletoEnviaAvaliacao()
+        api.Executar("INSERT INTO Pessoas (Cod_pes, Nome_pes, Email_pes) VALUES (66070, 'Cliente 66070', 'cli66070@example.com')")
+        api.Executar("INSERT INTO Vendas (Empresa_ven, Obra_Ven, Num_Ven, Cliente_Ven) VALUES (6607, 'BO66', 66070, 66070)")
+        api.Executar("INSERT INTO Boleto (SeuNum_Bol, Banco_Bol, NumArq_Bol, NossoNum_Bol, DataVenc_bol, ValDoc_Bol) VALUES (66070, 66, 1, '66070', '2026-07-10', 500)")
+        api.Executar("INSERT INTO ContasReceber (Empresa_prc, Obra_Prc, NumVend_prc, NumParc_Prc, Tipo_Prc, NumParcGer_Prc, Cliente_Prc, Data_Prc) VALUES (6607, 'BO66', 66070, 1, 'P', 1, 66070, '2026-07-10')")
+        api.Executar("INSERT INTO RecebAuto (SeuNum_Rea, Banco_Rea, NumParcPrc_Rea, TipoPrc_Rea, NumParcGerPrc_Rea, Empresa_rea, ObraPrc_Rea, NumVendPrc_Rea) VALUES (66070, 66, 1, 'P', 1, 6607, 'BO66', 66070)")
+        api.Executar("INSERT INTO Usuarios (Login_usr, Nome_usr, RepresentaGrupo_usr, RepresentaDepartamento_usr) VALUES ('bol66', 'Boleto 66070', 0, 0)")
+        api.CategoriaComFluxo("AT66070", 6607, "bol66", False)
+        api.Executar("INSERT INTO ConfigAtendimentoAutomatico (NumAcao_caa, CodigoCger_caa, NumCcm_caa, GerarAtdEncerrado_caa, DescrAtd_caa, UsrResp_caa) VALUES (1, 'AT66070', 6607, 1, 'Boleto gerado 66070', 'bol66')")
+        api.ContaDeEmail("bol66")
+
+        api.Postar("Atendimento/GravarAtendimentoAuto", "{""tipo_bol"":0,""banco"":""66"",""seu_numero"":""66070""}")
+        Assert.Equal(1L, CLng(api.Executar("SELECT COUNT(*) FROM Atendimento WHERE CodPes_atd = 66070 AND UsrCad_atd = 'TESTES' AND Status_atd = 1")))
+        Assert.Equal("Avaliação de atendimento", api.EmailRecebido("cli66070@example.com")?.Subject)
     End Sub
 End Class
