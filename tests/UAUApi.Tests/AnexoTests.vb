@@ -514,4 +514,47 @@ Public Class AnexoTests
         Assert.Equal(Net.HttpStatusCode.BadRequest, comentar("4901, 4902, A4901").StatusCode)
         Assert.Equal("1", api.Executar("SELECT COUNT(*) FROM Comentario WHERE NumDoc_Com = 'VENDAS 4902-A4901'"))
     End Sub
+
+    ''' <summary>
+    ''' The S3 stand-in (stubs/S3) on the port the site's S3 client is pointed at, with the bucket "anexos" in a folder of its own,
+    ''' and the S3 attachment settings (integration "AWS S3": key, secret, bucket) naming it; all go when disposed.
+    ''' </summary>
+    Private Class ArmazenamentoS3
+        Implements IDisposable
+        Private ReadOnly api As ApiFixture
+        Private ReadOnly dados As String = Path.Combine(Path.GetTempPath(), "s3-" & Guid.NewGuid().ToString("N"))
+        Private ReadOnly servidor As Process
+
+        Public Sub New(api As ApiFixture)
+            Me.api = api
+            Dim servidorS3 = Path.Combine(Path.GetDirectoryName(GetType(AnexoTests).Assembly.Location), "..", "..", "..", "..", "stubs", "S3", "S3Server.js")
+            servidor = Process.Start(New ProcessStartInfo("node", $"""{servidorS3}"" {api.PortaS3} ""{dados}"" anexos") With {.UseShellExecute = False})
+            ApiFixture.Aguardar(api.PortaS3, "the S3 stand-in")
+            api.Executar("INSERT INTO Integracao (Nome_int, Descr_int, DataCad_int, Ativo_int) VALUES ('AWS S3', 'Armazenamento de arquivos AWS S3', '2024-01-01', 1)")
+            api.Executar("INSERT INTO IntegracaoConfig (NumInt_intc, Configuracao_intc, Valor_intc, Ativo_intc) SELECT Num_int, c.Nome, c.Valor, 1 FROM Integracao, " &
+                "(SELECT 'AWS Key' AS Nome, 'S3RVER' AS Valor UNION ALL SELECT 'AWS Secret', 'S3RVER' UNION ALL SELECT 'AWS BucketName', 'anexos') c WHERE Nome_int = 'AWS S3'")
+        End Sub
+
+        Public Sub Dispose() Implements IDisposable.Dispose
+            api.Executar("DELETE FROM IntegracaoConfig WHERE NumInt_intc IN (SELECT Num_int FROM Integracao WHERE Nome_int = 'AWS S3')")
+            api.Executar("DELETE FROM Integracao WHERE Nome_int = 'AWS S3'")
+            servidor.Kill()
+            servidor.WaitForExit()
+            Directory.Delete(dados, True)
+        End Sub
+    End Class
+
+    ''' <summary>A file sent for AWS S3 (origem 2) is stored in the settings' bucket and linked with that origin, and read back from there by its name.</summary>
+    <Fact>
+    Public Sub ArquivoBase64GravadoNoS3ELidoDeLa()
+        api.Executar(VinculoPessoas)
+        api.Executar("INSERT INTO Pessoas (Cod_pes, Nome_pes) VALUES (70201, 'Nair')")
+        Using New ArmazenamentoS3(api)
+            api.Postar("Anexo/AnexarArquivosBase64Request", "{""empresa"":1,""usuario"":""ROOT"",""lista_arquivos"":[{""ConteudoArquivo"":""" &
+                Convert.ToBase64String(Encoding.UTF8.GetBytes("laudo 70201")) & """,""Identificador"":""PESSOAS 70201"",""NomeArquivo"":""s70201"",""Extension"":""txt"",""Origem"":2}]}")
+
+            Assert.Equal(2, CInt(api.Executar("SELECT Origem_arq FROM ArquivoVinculado WHERE Identificador_arq = 'PESSOAS 70201'")))
+            Assert.Equal("laudo 70201", Encoding.UTF8.GetString(Convert.FromBase64String(JToken.Parse(api.Postar("Anexo/RetornaArquivoEmBytesBase64", "{""nome_arquivo"":""s70201.txt|2""}")).Value(Of String)())))
+        End Using
+    End Sub
 End Class

@@ -19,6 +19,8 @@ Public Class ApiFixture
     Public ReadOnly Property Cliente As HttpClient
     Public ReadOnly Property Site As String
     Public ReadOnly Property ConexaoBanco As String
+    ''' <summary>The port of the S3 stand-in (stubs/S3) that the site's S3 client is pointed at (the SDK's AWS_ENDPOINT_URL_S3); the tests that reach it start it.</summary>
+    Public ReadOnly Property PortaS3 As Integer = PortaLivre()
 
     Public Sub New()
         Me.New(False)
@@ -54,6 +56,7 @@ Public Class ApiFixture
             File.Copy(Path.Combine(raiz, "tests", "SiteDeTestes", "bin", "Release", "UAUApi.SiteDeTestes.dll"), Path.Combine(Site, "bin", "UAUApi.SiteDeTestes.dll"))
         End If
 
+        Environment.SetEnvironmentVariable("AWS_ENDPOINT_URL_S3", $"http://127.0.0.1:{PortaS3}")
         Dim porta = PortaLivre()
         servidor = Iniciar(Path.Combine(raiz, "stubs", "WebHost", "bin", "Release", "UauWebHost.exe"),
             $"--address 127.0.0.1 --port {porta} --root ""{Site}""", pasta)
@@ -134,7 +137,7 @@ Public Class ApiFixture
         Return processo
     End Function
 
-    Private Shared Sub Aguardar(porta As Integer, nome As String)
+    Friend Shared Sub Aguardar(porta As Integer, nome As String)
         Dim limite = DateTime.Now.AddSeconds(60)
         Do
             Try
