@@ -557,4 +557,20 @@ Public Class AnexoTests
             Assert.Equal("laudo 70201", Encoding.UTF8.GetString(Convert.FromBase64String(JToken.Parse(api.Postar("Anexo/RetornaArquivoEmBytesBase64", "{""nome_arquivo"":""s70201.txt|2""}")).Value(Of String)())))
         End Using
     End Sub
+
+    ''' <summary>An image sent for AWS S3 (origem 2) in a folder is stored there, and downloaded from the bucket into the zip by that path.</summary>
+    <Fact>
+    Public Sub ImagemNaPastaDoS3BaixadaNoZip()
+        api.Executar(VinculoPessoas)
+        api.Executar("INSERT INTO Pessoas (Cod_pes, Nome_pes) VALUES (70202, 'Olga')")
+        Using New ArmazenamentoS3(api)
+            api.Postar("Anexo/AnexarBase64Imagem", "{""arquivo"":""" & Convert.ToBase64String(Encoding.UTF8.GetBytes("imagem")) &
+                """,""nome"":""rosto70202"",""caminho"":""obra70202"",""identificador"":""PESSOAS 70202"",""usuario"":""U70202"",""extensaoImagem"":""png"",""origem"":2}")
+
+            Dim zip = api.Cliente.PostAsync("api/v1/Anexo/BaixarArquivos", New StringContent("{""Arquivos"":[{""CaminhoCompleto"":""obra70202\\rosto70202.png"",""Origem"":2}]}",
+                Encoding.UTF8, "application/json")).Result
+            Assert.Equal(Net.HttpStatusCode.OK, zip.StatusCode)
+            Assert.Contains("rosto70202.png", Encoding.ASCII.GetString(zip.Content.ReadAsByteArrayAsync().Result))
+        End Using
+    End Sub
 End Class

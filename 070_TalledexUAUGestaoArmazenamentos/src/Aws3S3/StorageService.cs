@@ -108,9 +108,9 @@ namespace Talledex.UAU.GestaoArmazenamentos.Aws3S3
             var pastasRetornadas = new List<Amazon.S3.IO.S3FileInfo>();
             Amazon.S3.IO.S3DirectoryInfo directory = null;
             if (!string.IsNullOrEmpty(pasta))
-                directory = new Amazon.S3.IO.S3DirectoryInfo((AmazonS3)s3Client, bucket, pasta);
+                directory = new Amazon.S3.IO.S3DirectoryInfo(s3Client, bucket, pasta);
             else
-                directory = new Amazon.S3.IO.S3DirectoryInfo((AmazonS3)s3Client, bucket);
+                directory = new Amazon.S3.IO.S3DirectoryInfo(s3Client, bucket);
 
             if (todasPastas)
             {
@@ -144,9 +144,9 @@ namespace Talledex.UAU.GestaoArmazenamentos.Aws3S3
             var pastasRetornadas = new List<Amazon.S3.IO.S3DirectoryInfo>();
             Amazon.S3.IO.S3DirectoryInfo directory = null;
             if (!string.IsNullOrEmpty(pasta))
-                directory = new Amazon.S3.IO.S3DirectoryInfo((AmazonS3)s3Client, bucket, pasta);
+                directory = new Amazon.S3.IO.S3DirectoryInfo(s3Client, bucket, pasta);
             else
-                directory = new Amazon.S3.IO.S3DirectoryInfo((AmazonS3)s3Client, bucket);
+                directory = new Amazon.S3.IO.S3DirectoryInfo(s3Client, bucket);
 
             if (todasPastas)
             {
@@ -183,7 +183,7 @@ namespace Talledex.UAU.GestaoArmazenamentos.Aws3S3
                 // Only backslashes are trimmed; a leading '/' stays part of the key.
                 var caminhoDoArquivo = relativePath.StartsWith(@"\") ? relativePath.TrimStart(new[] { '\\' }) : relativePath;
                 caminhoDoArquivo = caminhoDoArquivo.Replace(Path.DirectorySeparatorChar, '/');
-                var exists = new Amazon.S3.IO.S3FileInfo((AmazonS3)s3Client, bucket, caminhoDoArquivo).Exists;
+                var exists = new Amazon.S3.IO.S3FileInfo(s3Client, bucket, caminhoDoArquivo).Exists;
 
                 if (exists)
                     return true;
@@ -222,7 +222,7 @@ namespace Talledex.UAU.GestaoArmazenamentos.Aws3S3
             using (s3Client = CriarInstanciaS3Client(Usuario, Senha))
             {
                 path = path.StartsWith(@"\") ? path.TrimStart(new[] { '\\' }) : path;
-                var exists = new Amazon.S3.IO.S3FileInfo((AmazonS3)s3Client, bucket, path).Exists;
+                var exists = new Amazon.S3.IO.S3FileInfo(s3Client, bucket, path).Exists;
 
                 if (exists)
                     return true;
