@@ -573,4 +573,23 @@ Public Class AnexoTests
             Assert.Contains("rosto70202.png", Encoding.ASCII.GetString(zip.Content.ReadAsByteArrayAsync().Result))
         End Using
     End Sub
+
+    ''' <summary>
+    ''' With the S3 settings renaming files, a file sent for AWS S3 is named by its key, and a second one of that key, finding the
+    ''' first's name in the bucket, is numbered.
+    ''' </summary>
+    <Fact>
+    Public Sub ArquivoRenomeadoNoS3NumeradoQuandoONomeExiste()
+        api.Executar(VinculoPessoas)
+        api.Executar("INSERT INTO Pessoas (Cod_pes, Nome_pes) VALUES (70203, 'Rosa')")
+        Dim item = Function(nome As String) "{""ConteudoArquivo"":""" & Convert.ToBase64String(Encoding.UTF8.GetBytes(nome)) &
+            """,""Identificador"":""PESSOAS 70203"",""NomeArquivo"":""" & nome & """,""Extension"":""txt"",""Origem"":2}"
+        Using New ArmazenamentoS3(api)
+            api.Executar("INSERT INTO IntegracaoConfig (NumInt_intc, Configuracao_intc, Valor_intc, Ativo_intc) SELECT Num_int, 'RenomearArquivo', '1', 1 FROM Integracao WHERE Nome_int = 'AWS S3'")
+
+            api.Postar("Anexo/AnexarArquivosBase64Request", "{""empresa"":1,""usuario"":""ROOT"",""lista_arquivos"":[" & item("a70203") & "," & item("b70203") & "]}")
+
+            Assert.Equal(2, CInt(api.Executar("SELECT COUNT(*) FROM ArquivoVinculado WHERE Identificador_arq = 'PESSOAS 70203' AND Caminho_arq IN ('/0-PESSOAS-70203.txt', '/0-PESSOAS-70203(1).txt')")))
+        End Using
+    End Sub
 End Class
