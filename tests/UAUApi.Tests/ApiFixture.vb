@@ -21,6 +21,10 @@ Public Class ApiFixture
     Public ReadOnly Property ConexaoBanco As String
     ''' <summary>The port of the S3 stand-in (stubs/S3) that the site's S3 client is pointed at (the SDK's AWS_ENDPOINT_URL_S3); the tests that reach it start it.</summary>
     Public ReadOnly Property PortaS3 As Integer = PortaLivre()
+    ''' <summary>The port the site's settings name for the support site's web service (its stand-in is started by the tests that reach it).</summary>
+    Public ReadOnly Property PortaSite As Integer = PortaLivre()
+    ''' <summary>The port the site's Web.config names for the payment intermediary (appSettings PJBankUrl).</summary>
+    Public ReadOnly Property PortaPJBank As Integer = PortaLivre()
 
     Public Sub New()
         Me.New(False)
@@ -28,10 +32,7 @@ Public Class ApiFixture
 
     ''' <param name="comOsChecks">True serves the site as start.sh does: its own Global.asax, behind its checks.</param>
     Friend Sub New(comOsChecks As Boolean)
-        Dim raiz = Path.GetDirectoryName(GetType(ApiFixture).Assembly.Location)
-        While Not File.Exists(Path.Combine(raiz, "Backend.sln"))
-            raiz = Path.GetDirectoryName(raiz.TrimEnd(Path.DirectorySeparatorChar))
-        End While
+        Dim raiz = ApiFixture.Raiz
         Dim publicado = Path.Combine(raiz, "out", "UAUApi")
         pasta = Path.Combine(Path.GetTempPath(), "uauapi-" & Guid.NewGuid().ToString("N"))
         Site = Path.Combine(pasta, "UAUApi")
@@ -46,6 +47,8 @@ Public Class ApiFixture
 
         File.WriteAllText(Path.Combine(Site, "Web.config"),
             File.ReadAllText(Path.Combine(publicado, "Web.config")).Replace("127.0.0.1,1433", $"127.0.0.1,{portaBanco}") _
+            .Replace("http://127.0.0.1:9311/", $"http://127.0.0.1:{PortaPJBank}/") _
+            .Replace("127.0.0.1:9001/", $"127.0.0.1:{PortaSite}/") _
             .Replace("<appSettings>", $"<appSettings>{Environment.NewLine}    <add key=""UsuarioDosTestes"" value=""{Usuario}"" />"))
         If comOsChecks Then
             File.Copy(Path.Combine(publicado, "Global.asax"), Path.Combine(Site, "Global.asax"))
@@ -115,6 +118,24 @@ Public Class ApiFixture
         Return anexos
     End Function
 
+    ''' <summary>The repository's root: the folder above the tests that holds Backend.sln.</summary>
+    Friend Shared ReadOnly Property Raiz As String
+        Get
+            Dim pasta = Path.GetDirectoryName(GetType(ApiFixture).Assembly.Location)
+            While Not File.Exists(Path.Combine(pasta, "Backend.sln"))
+                pasta = Path.GetDirectoryName(pasta.TrimEnd(Path.DirectorySeparatorChar))
+            End While
+            Return pasta
+        End Get
+    End Property
+
+    ''' <summary>Starts the stand-in stubs/pasta (its Release build, programa) on the port and waits until it listens.</summary>
+    Friend Shared Function IniciarStandIn(pasta As String, programa As String, porta As Integer) As Process
+        Dim processo = Iniciar(Path.Combine(Raiz, "stubs", pasta, "bin", "Release", programa), $"--port {porta}")
+        Aguardar(porta, programa)
+        Return processo
+    End Function
+
     Friend Shared Function PortaLivre() As Integer
         Dim listener As New TcpListener(IPAddress.Loopback, 0)
         listener.Start()
@@ -127,7 +148,7 @@ Public Class ApiFixture
     ''' With a temporary folder, the program keeps its temporary files there (the web host's shadow copy of the site's bin
     ''' is some 125 MB a run), so they go when the folder is deleted.
     ''' </summary>
-    Private Shared Function Iniciar(programa As String, argumentos As String, Optional temporaria As String = Nothing) As Process
+    Friend Shared Function Iniciar(programa As String, argumentos As String, Optional temporaria As String = Nothing) As Process
         Dim info As New ProcessStartInfo("mono", $"""{programa}"" {argumentos}") With {
             .UseShellExecute = False, .RedirectStandardOutput = True, .RedirectStandardError = True}
         If temporaria IsNot Nothing Then info.EnvironmentVariables("TMPDIR") = temporaria
