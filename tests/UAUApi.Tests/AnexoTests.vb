@@ -457,20 +457,6 @@ Public Class AnexoTests
         Next
     End Sub
 
-    ''' <summary>An image sent for AWS S3 (origem 2) goes to that storage: with no S3 attachment settings it is refused naming them, and nothing is written in the local folder nor linked.</summary>
-    <Fact>
-    Public Sub ImagemBase64ParaAwsS3NaoGravadaNaPastaLocal()
-        Dim pasta = api.PastaDeAnexos()
-        api.Executar(VinculoPessoas)
-        api.Executar("INSERT INTO Pessoas (Cod_pes, Nome_pes) VALUES (62010, 'Ines')")
-        Dim resposta = api.Cliente.PostAsync("api/v1/Anexo/AnexarBase64Imagem", New StringContent("{""arquivo"":""" & Convert.ToBase64String(Encoding.UTF8.GetBytes("imagem")) &
-            """,""nome"":""rosto62010"",""identificador"":""PESSOAS 62010"",""usuario"":""U62010"",""extensaoImagem"":""png"",""origem"":2}", Encoding.UTF8, "application/json")).Result
-
-        Assert.Contains("AWS S3", resposta.Content.ReadAsStringAsync().Result)
-        Assert.False(File.Exists(Path.Combine(pasta, "rosto62010.png")))
-        Assert.Equal(0, CInt(api.Executar("SELECT COUNT(*) FROM ArquivoVinculado WHERE Identificador_arq = 'PESSOAS 62010'")))
-    End Sub
-
     ''' <summary>
     ''' The keys of comments and files are listed, each with its fields in order and an example of its values: every
     ''' example has one value per field, and the service order item's example lists files by that key (none stored, so
@@ -516,80 +502,55 @@ Public Class AnexoTests
     End Sub
 
     ''' <summary>
-    ''' The S3 stand-in (stubs/S3) on the port the site's S3 client is pointed at, with the bucket "anexos" in a folder of its own,
-    ''' and the S3 attachment settings (integration "AWS S3": key, secret, bucket) naming it; all go when disposed.
+    ''' A file sent for AWS S3 (origem 2), the S3 settings renaming files (ApiFixture), is stored in the settings' bucket named by its
+    ''' key and linked with that origin, and read back from there by that name.
     ''' </summary>
-    Private Class ArmazenamentoS3
-        Implements IDisposable
-        Private ReadOnly api As ApiFixture
-        Private ReadOnly dados As String = Path.Combine(Path.GetTempPath(), "s3-" & Guid.NewGuid().ToString("N"))
-        Private ReadOnly servidor As Process
-
-        Public Sub New(api As ApiFixture)
-            Me.api = api
-            Dim servidorS3 = Path.Combine(Path.GetDirectoryName(GetType(AnexoTests).Assembly.Location), "..", "..", "..", "..", "stubs", "S3", "S3Server.js")
-            servidor = Process.Start(New ProcessStartInfo("node", $"""{servidorS3}"" {api.PortaS3} ""{dados}"" anexos") With {.UseShellExecute = False})
-            ApiFixture.Aguardar(api.PortaS3, "the S3 stand-in")
-            api.Executar("INSERT INTO Integracao (Nome_int, Descr_int, DataCad_int, Ativo_int) VALUES ('AWS S3', 'Armazenamento de arquivos AWS S3', '2024-01-01', 1)")
-            api.Executar("INSERT INTO IntegracaoConfig (NumInt_intc, Configuracao_intc, Valor_intc, Ativo_intc) SELECT Num_int, c.Nome, c.Valor, 1 FROM Integracao, " &
-                "(SELECT 'AWS Key' AS Nome, 'S3RVER' AS Valor UNION ALL SELECT 'AWS Secret', 'S3RVER' UNION ALL SELECT 'AWS BucketName', 'anexos') c WHERE Nome_int = 'AWS S3'")
-        End Sub
-
-        Public Sub Dispose() Implements IDisposable.Dispose
-            api.Executar("DELETE FROM IntegracaoConfig WHERE NumInt_intc IN (SELECT Num_int FROM Integracao WHERE Nome_int = 'AWS S3')")
-            api.Executar("DELETE FROM Integracao WHERE Nome_int = 'AWS S3'")
-            servidor.Kill()
-            servidor.WaitForExit()
-            Directory.Delete(dados, True)
-        End Sub
-    End Class
-
-    ''' <summary>A file sent for AWS S3 (origem 2) is stored in the settings' bucket and linked with that origin, and read back from there by its name.</summary>
     <Fact>
     Public Sub ArquivoBase64GravadoNoS3ELidoDeLa()
+        api.ArmazenamentoS3()
         api.Executar(VinculoPessoas)
         api.Executar("INSERT INTO Pessoas (Cod_pes, Nome_pes) VALUES (70201, 'Nair')")
-        Using New ArmazenamentoS3(api)
-            api.Postar("Anexo/AnexarArquivosBase64Request", "{""empresa"":1,""usuario"":""ROOT"",""lista_arquivos"":[{""ConteudoArquivo"":""" &
-                Convert.ToBase64String(Encoding.UTF8.GetBytes("laudo 70201")) & """,""Identificador"":""PESSOAS 70201"",""NomeArquivo"":""s70201"",""Extension"":""txt"",""Origem"":2}]}")
+        api.Postar("Anexo/AnexarArquivosBase64Request", "{""empresa"":1,""usuario"":""ROOT"",""lista_arquivos"":[{""ConteudoArquivo"":""" &
+            Convert.ToBase64String(Encoding.UTF8.GetBytes("laudo 70201")) & """,""Identificador"":""PESSOAS 70201"",""NomeArquivo"":""s70201"",""Extension"":""txt"",""Origem"":2}]}")
 
-            Assert.Equal(2, CInt(api.Executar("SELECT Origem_arq FROM ArquivoVinculado WHERE Identificador_arq = 'PESSOAS 70201'")))
-            Assert.Equal("laudo 70201", Encoding.UTF8.GetString(Convert.FromBase64String(JToken.Parse(api.Postar("Anexo/RetornaArquivoEmBytesBase64", "{""nome_arquivo"":""s70201.txt|2""}")).Value(Of String)())))
-        End Using
-    End Sub
-
-    ''' <summary>An image sent for AWS S3 (origem 2) in a folder is stored there, and downloaded from the bucket into the zip by that path.</summary>
-    <Fact>
-    Public Sub ImagemNaPastaDoS3BaixadaNoZip()
-        api.Executar(VinculoPessoas)
-        api.Executar("INSERT INTO Pessoas (Cod_pes, Nome_pes) VALUES (70202, 'Olga')")
-        Using New ArmazenamentoS3(api)
-            api.Postar("Anexo/AnexarBase64Imagem", "{""arquivo"":""" & Convert.ToBase64String(Encoding.UTF8.GetBytes("imagem")) &
-                """,""nome"":""rosto70202"",""caminho"":""obra70202"",""identificador"":""PESSOAS 70202"",""usuario"":""U70202"",""extensaoImagem"":""png"",""origem"":2}")
-
-            Dim zip = api.Cliente.PostAsync("api/v1/Anexo/BaixarArquivos", New StringContent("{""Arquivos"":[{""CaminhoCompleto"":""obra70202\\rosto70202.png"",""Origem"":2}]}",
-                Encoding.UTF8, "application/json")).Result
-            Assert.Equal(Net.HttpStatusCode.OK, zip.StatusCode)
-            Assert.Contains("rosto70202.png", Encoding.ASCII.GetString(zip.Content.ReadAsByteArrayAsync().Result))
-        End Using
+        Assert.Equal("/0-PESSOAS-70201.txt 2", api.Executar("SELECT Caminho_arq + ' ' + CAST(Origem_arq AS VARCHAR) FROM ArquivoVinculado WHERE Identificador_arq = 'PESSOAS 70201'"))
+        Assert.Equal("laudo 70201", Encoding.UTF8.GetString(Convert.FromBase64String(JToken.Parse(api.Postar("Anexo/RetornaArquivoEmBytesBase64", "{""nome_arquivo"":""0-PESSOAS-70201.txt|2""}")).Value(Of String)())))
     End Sub
 
     ''' <summary>
-    ''' With the S3 settings renaming files, a file sent for AWS S3 is named by its key, and a second one of that key, finding the
-    ''' first's name in the bucket, is numbered.
+    ''' An image sent for AWS S3 (origem 2) is stored in the bucket named by its key (the S3 settings renaming files), not in the local
+    ''' attachment folder, and downloaded from the bucket into the zip by that name.
+    ''' </summary>
+    <Fact>
+    Public Sub ImagemNoS3BaixadaNoZip()
+        api.ArmazenamentoS3()
+        Dim pasta = api.PastaDeAnexos()
+        api.Executar(VinculoPessoas)
+        api.Executar("INSERT INTO Pessoas (Cod_pes, Nome_pes) VALUES (70202, 'Olga')")
+        api.Postar("Anexo/AnexarBase64Imagem", "{""arquivo"":""" & Convert.ToBase64String(Encoding.UTF8.GetBytes("imagem")) &
+            """,""nome"":""rosto70202"",""identificador"":""PESSOAS 70202"",""usuario"":""U70202"",""extensaoImagem"":""png"",""origem"":2}")
+
+        Assert.Empty(Directory.GetFiles(pasta, "*70202*", SearchOption.AllDirectories))
+        Dim zip = api.Cliente.PostAsync("api/v1/Anexo/BaixarArquivos", New StringContent("{""Arquivos"":[{""CaminhoCompleto"":""0-PESSOAS-70202.png"",""Origem"":2}]}",
+            Encoding.UTF8, "application/json")).Result
+        Assert.Equal(Net.HttpStatusCode.OK, zip.StatusCode)
+        Assert.Contains("0-PESSOAS-70202.png", Encoding.ASCII.GetString(zip.Content.ReadAsByteArrayAsync().Result))
+    End Sub
+
+    ''' <summary>
+    ''' With the S3 settings renaming files (ApiFixture), a second file sent for AWS S3 of a key, finding the first's name in the
+    ''' bucket, is numbered.
     ''' </summary>
     <Fact>
     Public Sub ArquivoRenomeadoNoS3NumeradoQuandoONomeExiste()
+        api.ArmazenamentoS3()
         api.Executar(VinculoPessoas)
         api.Executar("INSERT INTO Pessoas (Cod_pes, Nome_pes) VALUES (70203, 'Rosa')")
         Dim item = Function(nome As String) "{""ConteudoArquivo"":""" & Convert.ToBase64String(Encoding.UTF8.GetBytes(nome)) &
             """,""Identificador"":""PESSOAS 70203"",""NomeArquivo"":""" & nome & """,""Extension"":""txt"",""Origem"":2}"
-        Using New ArmazenamentoS3(api)
-            api.Executar("INSERT INTO IntegracaoConfig (NumInt_intc, Configuracao_intc, Valor_intc, Ativo_intc) SELECT Num_int, 'RenomearArquivo', '1', 1 FROM Integracao WHERE Nome_int = 'AWS S3'")
 
-            api.Postar("Anexo/AnexarArquivosBase64Request", "{""empresa"":1,""usuario"":""ROOT"",""lista_arquivos"":[" & item("a70203") & "," & item("b70203") & "]}")
+        api.Postar("Anexo/AnexarArquivosBase64Request", "{""empresa"":1,""usuario"":""ROOT"",""lista_arquivos"":[" & item("a70203") & "," & item("b70203") & "]}")
 
-            Assert.Equal(2, CInt(api.Executar("SELECT COUNT(*) FROM ArquivoVinculado WHERE Identificador_arq = 'PESSOAS 70203' AND Caminho_arq IN ('/0-PESSOAS-70203.txt', '/0-PESSOAS-70203(1).txt')")))
-        End Using
+        Assert.Equal(2, CInt(api.Executar("SELECT COUNT(*) FROM ArquivoVinculado WHERE Identificador_arq = 'PESSOAS 70203' AND Caminho_arq IN ('/0-PESSOAS-70203.txt', '/0-PESSOAS-70203(1).txt')")))
     End Sub
 End Class

@@ -16,10 +16,11 @@ Public Class ApiFixture
     Private ReadOnly servidor As Process
     Private ReadOnly banco As Process
     Private ReadOnly pasta As String
+    Private s3 As Process
     Public ReadOnly Property Cliente As HttpClient
     Public ReadOnly Property Site As String
     Public ReadOnly Property ConexaoBanco As String
-    ''' <summary>The port of the S3 stand-in (stubs/S3) that the site's S3 client is pointed at (the SDK's AWS_ENDPOINT_URL_S3); the tests that reach it start it.</summary>
+    ''' <summary>The port of the S3 stand-in (stubs/S3) that the site's S3 client is pointed at (the SDK's AWS_ENDPOINT_URL_S3); the tests that reach it start it (<see cref="ArmazenamentoS3"/>).</summary>
     Public ReadOnly Property PortaS3 As Integer = PortaLivre()
     ''' <summary>The port the site's settings name for the support site's web service (its stand-in is started by the tests that reach it).</summary>
     Public ReadOnly Property PortaSite As Integer = PortaLivre()
@@ -44,6 +45,12 @@ Public Class ApiFixture
             $"--port {portaBanco} --schema ""{schema}"" --database ""{Path.Combine(pasta, "uau.db")}""")
         Aguardar(portaBanco, "the SQL Server stand-in")
         ConexaoBanco = $"Data Source=127.0.0.1,{portaBanco};Initial Catalog=UAU;User ID=usruau;Password=123;Encrypt=false;Pooling=false"
+        ' The S3 attachment settings (integration "AWS S3": the S3 stand-in's key and secret, its bucket, files renamed by their key),
+        ' in before the site reads any and left for the run: each thread of the site keeps the storage settings it read first.
+        Executar("INSERT INTO Integracao (Nome_int, Descr_int, DataCad_int, Ativo_int) VALUES ('AWS S3', 'Armazenamento de arquivos AWS S3', '2024-01-01', 1)")
+        Executar("INSERT INTO IntegracaoConfig (NumInt_intc, Configuracao_intc, Valor_intc, Ativo_intc) SELECT Num_int, c.Nome, c.Valor, 1 FROM Integracao, " &
+            "(SELECT 'AWS Key' AS Nome, 'S3RVER' AS Valor UNION ALL SELECT 'AWS Secret', 'S3RVER' UNION ALL SELECT 'AWS BucketName', 'anexos' " &
+            "UNION ALL SELECT 'RenomearArquivo', '1') c WHERE Nome_int = 'AWS S3'")
 
         File.WriteAllText(Path.Combine(Site, "Web.config"),
             File.ReadAllText(Path.Combine(publicado, "Web.config")).Replace("127.0.0.1,1433", $"127.0.0.1,{portaBanco}") _
@@ -118,6 +125,16 @@ Public Class ApiFixture
         Return anexos
     End Function
 
+    ''' <summary>
+    ''' The S3 stand-in (stubs/S3) on <see cref="PortaS3"/> with the settings' bucket "anexos" in the run's folder, started on first
+    ''' use and left for the run, as the settings naming it are.
+    ''' </summary>
+    Public Sub ArmazenamentoS3()
+        If s3 IsNot Nothing Then Return
+        s3 = Process.Start(New ProcessStartInfo("node", $"""{Path.Combine(Raiz, "stubs", "S3", "S3Server.js")}"" {PortaS3} ""{Path.Combine(pasta, "s3")}"" anexos") With {.UseShellExecute = False})
+        Aguardar(PortaS3, "the S3 stand-in")
+    End Sub
+
     ''' <summary>The repository's root: the folder above the tests that holds Backend.sln.</summary>
     Friend Shared ReadOnly Property Raiz As String
         Get
@@ -174,7 +191,7 @@ Public Class ApiFixture
 
     Public Sub Dispose() Implements IDisposable.Dispose
         Cliente.Dispose()
-        For Each processo In {servidor, banco}
+        For Each processo In {servidor, banco, s3}.Where(Function(p) p IsNot Nothing)
             If Not processo.HasExited Then processo.Kill()
             processo.WaitForExit(10000)
         Next
