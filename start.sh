@@ -5,24 +5,29 @@
 # on 127.0.0.1:9000. Ctrl-C stops them all.
 set -euo pipefail
 cd "$(dirname "$0")"
-mkdir -p out
+mkdir -p out/s3 out/correio
 servidores=()
 trap 'kill ${servidores[*]} 2>/dev/null' EXIT
-# iniciar LOG PROGRAM ARGS...: starts a stand-in with mono, its output in out/LOG.log, and waits until it listens.
+# iniciar LOG PORT COMMAND...: starts a server, its output in out/LOG.log, and waits until it listens on the port.
 iniciar() {
-  local log="out/$1.log"; shift
-  mono "$@" > "$log" 2>&1 &
+  local log="out/$1.log" porta=$2; shift 2
+  "$@" > "$log" 2>&1 &
   servidores+=($!)
-  until grep -q "listening" "$log"; do
+  until (echo > "/dev/tcp/127.0.0.1/$porta") 2>/dev/null; do
     kill -0 "${servidores[-1]}" 2>/dev/null || { cat "$log"; exit 1; }
     sleep 0.2
   done
 }
-iniciar sqlserver stubs/SqlServerStandIn/bin/Release/SqlServerStandIn.exe --port 1433 \
+iniciar sqlserver 1433 mono stubs/SqlServerStandIn/bin/Release/SqlServerStandIn.exe --port 1433 \
   --schema 078_TalledexUAURepositorio/src/Schema.sql --database out/uau.db
-iniciar supportsite stubs/SupportSite/bin/Release/SupportSite.exe --port 9001
-iniciar assinaturas stubs/SignatureStandIn/bin/Release/SignatureStandIn.exe --port 9310
-iniciar pixbancos stubs/PixBancos/bin/Release/PixBancos.exe --port 9110
-iniciar pjbank stubs/PJBank/bin/Release/PJBankStandIn.exe --port 9311
-iniciar spcboavista stubs/SpcBoaVista/bin/Release/SpcBoaVistaStandIn.exe --port 9320
+iniciar supportsite 9001 mono stubs/SupportSite/bin/Release/SupportSite.exe --port 9001
+iniciar pixbancos 9110 mono stubs/PixBancos/bin/Release/PixBancos.exe --port 9110
+iniciar assinaturas 9310 mono stubs/SignatureStandIn/bin/Release/SignatureStandIn.exe --port 9310
+iniciar pjbank 9311 mono stubs/PJBank/bin/Release/PJBankStandIn.exe --port 9311
+iniciar spcboavista 9320 mono stubs/SpcBoaVista/bin/Release/SpcBoaVistaStandIn.exe --port 9320
+iniciar correio 2525 maildev --smtp 2525 --ip 127.0.0.1 --disable-web --silent --incoming-user smtp \
+  --incoming-pass senha-smtp --mail-directory out/correio
+[ -d stubs/S3/node_modules ] || npm ci --prefix stubs/S3 --no-audit --no-fund >/dev/null
+iniciar s3 4568 node stubs/S3/S3Server.js 4568 out/s3 anexos
+export AWS_ENDPOINT_URL_S3=http://127.0.0.1:4568
 mono stubs/WebHost/bin/Release/UauWebHost.exe --address 127.0.0.1 --port 9000 --root out/UAUApi
