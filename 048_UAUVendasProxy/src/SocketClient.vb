@@ -9,7 +9,7 @@ Public Class SocketClient
     ''' Shared fields, so every request in the process uses the same host and port.
     ''' </summary>
     Public Shared Host As String = "127.0.0.1"
-    Public Shared Port As Integer = 8900
+    Public Shared Port As Integer = CInt(If(System.Configuration.ConfigurationManager.AppSettings("PortaParcelasTempProxy"), "8900"))
     Friend Const MinPort As Integer = 8900
     Friend Const MaxPort As Integer = 65535
     Public Shared ProcessID As Integer = 0

@@ -16,6 +16,10 @@ Public Class ApiFixture
     Private ReadOnly servidor As Process
     Private ReadOnly banco As Process
     Private ReadOnly pasta As String
+    Private ReadOnly raiz As String
+    Private ReadOnly portaBanco As Integer
+    ''' <summary>The application server's port, which the site's appSettings PortaParcelasTempProxy names.</summary>
+    Private ReadOnly portaServidorDeAplicacao As Integer = PortaLivre()
     Public ReadOnly Property Cliente As HttpClient
     Public ReadOnly Property Site As String
     Public ReadOnly Property ConexaoBanco As String
@@ -26,7 +30,7 @@ Public Class ApiFixture
 
     ''' <param name="comOsChecks">True serves the site as start.sh does: its own Global.asax, behind its checks.</param>
     Friend Sub New(comOsChecks As Boolean)
-        Dim raiz = Path.GetDirectoryName(GetType(ApiFixture).Assembly.Location)
+        raiz = Path.GetDirectoryName(GetType(ApiFixture).Assembly.Location)
         While Not File.Exists(Path.Combine(raiz, "Backend.sln"))
             raiz = Path.GetDirectoryName(raiz.TrimEnd(Path.DirectorySeparatorChar))
         End While
@@ -35,7 +39,7 @@ Public Class ApiFixture
         Site = Path.Combine(pasta, "UAUApi")
         Directory.CreateDirectory(Site)
 
-        Dim portaBanco = PortaLivre()
+        portaBanco = PortaLivre()
         Dim schema = Path.Combine(raiz, "078_TalledexUAURepositorio", "src", "Schema.sql")
         banco = Iniciar(Path.Combine(raiz, "stubs", "SqlServerStandIn", "bin", "Release", "SqlServerStandIn.exe"),
             $"--port {portaBanco} --schema ""{schema}"" --database ""{Path.Combine(pasta, "uau.db")}""")
@@ -44,6 +48,7 @@ Public Class ApiFixture
 
         File.WriteAllText(Path.Combine(Site, "Web.config"),
             File.ReadAllText(Path.Combine(publicado, "Web.config")).Replace("127.0.0.1,1433", $"127.0.0.1,{portaBanco}") _
+            .Replace("key=""PortaParcelasTempProxy"" value=""8900""", $"key=""PortaParcelasTempProxy"" value=""{portaServidorDeAplicacao}""") _
             .Replace("<appSettings>", $"<appSettings>{Environment.NewLine}    <add key=""UsuarioDosTestes"" value=""{Usuario}"" />"))
         If comOsChecks Then
             File.Copy(Path.Combine(publicado, "Global.asax"), Path.Combine(Site, "Global.asax"))
@@ -110,6 +115,32 @@ Public Class ApiFixture
             Executar($"INSERT INTO ConfigGerais (Item_cfg, Configuracao_cfg, Valor_cfg) VALUES ('ConfGeral', 'WCaminhoFoto', '{anexos}')")
         End If
         Return anexos
+    End Function
+
+    ''' <summary>
+    ''' Starts the application server (012's ParcelasTempProxy) on the port the site's settings name, on the stand-in's
+    ''' database, from a folder of its own whose configuration names both, for the time of acao (it stops itself 30
+    ''' seconds after it starts); acao's result.
+    ''' </summary>
+    Public Function ComServidorDeAplicacao(Of T)(acao As Func(Of T)) As T
+        Dim programa = Path.Combine(raiz, "012_ParcelasTemp", "src", "bin", "Release")
+        Dim servidorDeAplicacao = Path.Combine(pasta, "ParcelasTempProxy-" & Guid.NewGuid().ToString("N"))
+        Process.Start("cp", $"-rs ""{programa}"" ""{servidorDeAplicacao}""").WaitForExit()
+        ' Mono reads the configuration beside the program's own file, not beside a link to it.
+        File.Delete(Path.Combine(servidorDeAplicacao, "ParcelasTempProxy.exe"))
+        File.Copy(Path.Combine(programa, "ParcelasTempProxy.exe"), Path.Combine(servidorDeAplicacao, "ParcelasTempProxy.exe"))
+        Dim configuracao = Path.Combine(servidorDeAplicacao, "ParcelasTempProxy.exe.config")
+        File.Delete(configuracao)
+        File.WriteAllText(configuracao, File.ReadAllText(Path.Combine(programa, "ParcelasTempProxy.exe.config")).Replace("127.0.0.1,1433", $"127.0.0.1,{portaBanco}") _
+            .Replace("value=""8900""", $"value=""{portaServidorDeAplicacao}"""))
+        Dim processo = Iniciar(Path.Combine(servidorDeAplicacao, "ParcelasTempProxy.exe"), "")
+        Try
+            Aguardar(portaServidorDeAplicacao, "the application server")
+            Return acao()
+        Finally
+            processo.Kill()
+            processo.WaitForExit()
+        End Try
     End Function
 
     Friend Shared Function PortaLivre() As Integer

@@ -27,14 +27,20 @@ namespace ParcelasTemp
         bool ConfigurarAmbienteWebServer([In] [MarshalAs(UnmanagedType.BStr)] string strStringConexao, [In] [MarshalAs(UnmanagedType.BStr)] string usrLoginLocal, [In] [MarshalAs(UnmanagedType.BStr)] string strSenhaRole, [In] [MarshalAs(UnmanagedType.Interface)] IAplicativoUAU ModuloUAU, [In] [MarshalAs(UnmanagedType.Interface)] RotinasGeral Rotinas, [In] [MarshalAs(UnmanagedType.Interface)] IBoletoUAU BoletoUAULocal);
     }
 
-    [ComImport]
+    /// <summary>
+    /// There is no COM here: the component's environment keeps the connection it is given for the members of
+    /// ParcelasTempProxyComponente and CalculoVendasComponente.
+    /// </summary>
     [Guid("0F0A7C36-3B0E-4F4B-9C55-2D1F7E6A8B41")]
     [ClassInterface(ClassInterfaceType.None)]
     [TypeLibType(TypeLibTypeFlags.FCanCreate)]
     public class AmbienteUAUClass : _AmbienteUAU, AmbienteUAU
     {
         [DispId(1)]
-        [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType = MethodCodeType.Runtime)]
-        public virtual extern bool ConfigurarAmbienteWebServer([In] [MarshalAs(UnmanagedType.BStr)] string strStringConexao, [In] [MarshalAs(UnmanagedType.BStr)] string usrLoginLocal, [In] [MarshalAs(UnmanagedType.BStr)] string strSenhaRole, [In] [MarshalAs(UnmanagedType.Interface)] IAplicativoUAU ModuloUAU, [In] [MarshalAs(UnmanagedType.Interface)] RotinasGeral Rotinas, [In] [MarshalAs(UnmanagedType.Interface)] IBoletoUAU BoletoUAULocal);
+        public virtual bool ConfigurarAmbienteWebServer([In] [MarshalAs(UnmanagedType.BStr)] string strStringConexao, [In] [MarshalAs(UnmanagedType.BStr)] string usrLoginLocal, [In] [MarshalAs(UnmanagedType.BStr)] string strSenhaRole, [In] [MarshalAs(UnmanagedType.Interface)] IAplicativoUAU ModuloUAU, [In] [MarshalAs(UnmanagedType.Interface)] RotinasGeral Rotinas, [In] [MarshalAs(UnmanagedType.Interface)] IBoletoUAU BoletoUAULocal)
+        {
+            ParcelasTempProxyComponente.Conexao = strStringConexao;
+            return true;
+        }
     }
 }

@@ -33,27 +33,20 @@ namespace ParcelasTemp
         _ParcelasTempProxy ParcelasTempProxy { [return: MarshalAs(UnmanagedType.Interface)] get; }
     }
 
-    [ComImport]
+    /// <summary>
+    /// There is no COM here: the work space is this class, and the component's calculation and proxy stand in
+    /// CalculoVendasComponente and ParcelasTempProxyComponente.
+    /// </summary>
     [Guid("6B415243-556B-40D3-86C5-76C93AC6F162")]
     [ClassInterface(ClassInterfaceType.None)]
     [TypeLibType(TypeLibTypeFlags.FCanCreate)]
     public class VendasWorkSpaceClass : _VendasWorkSpace, VendasWorkSpace
     {
         [DispId(1)]
-        public virtual extern dynamic CalculoVendas
-        {
-            [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType = MethodCodeType.Runtime)]
-            [return: MarshalAs(UnmanagedType.IDispatch)]
-            get;
-        }
+        public virtual dynamic CalculoVendas { get; } = new CalculoVendasComponente();
 
         [DispId(2)]
-        public virtual extern _ParcelasTempProxy ParcelasTempProxy
-        {
-            [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType = MethodCodeType.Runtime)]
-            [return: MarshalAs(UnmanagedType.Interface)]
-            get;
-        }
+        public virtual _ParcelasTempProxy ParcelasTempProxy { get; } = new ParcelasTempProxyComponente();
     }
 
     /// <summary>

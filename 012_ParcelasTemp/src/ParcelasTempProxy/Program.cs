@@ -28,7 +28,7 @@ namespace ParcelasTempProxy {
 
             TcpListener listener = null;
 
-            for (Int32 port = 8900; port < 65535; port++) {
+            for (Int32 port = Int32.Parse(System.Configuration.ConfigurationManager.AppSettings["PortaParcelasTempProxy"] ?? "8900"); port < 65535; port++) {
                 try {
                     listener = new TcpListener(IPAddress.Loopback, port);
                     listener.Start();

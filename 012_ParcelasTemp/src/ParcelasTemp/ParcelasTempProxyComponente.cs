@@ -1,0 +1,150 @@
+// Stands in for the ParcelasTemp COM component (a Windows DLL that can't be had here): the members of its proxy
+// (_ParcelasTempProxy) that ParcelasTempProxy's requests reach, computed from the database the component is connected
+// to (AmbienteUAU.ConfigurarAmbienteWebServer's connection or, until one is given, appSettings UAUConnection of the
+// program's configuration). A report's rows are written into a global temporary table whose name is the answer: the
+// callers read it with SELECT * FROM.
+using System;
+using System.Collections.Generic;
+using System.Configuration;
+using System.Data.SqlClient;
+using System.Globalization;
+using System.Linq;
+using ADODB;
+
+namespace ParcelasTemp
+{
+    public class ParcelasTempProxyComponente : _ParcelasTempProxy
+    {
+        public static string Conexao = ConfigurationManager.AppSettings["UAUConnection"];
+
+        /// <summary>What an instalment received paid: its value with its additions, less its discount.</summary>
+        const string Pago = "(ISNULL(r.Valor_Rec, 0) + ISNULL(r.VlCorrecao_Rec, 0) + ISNULL(r.VlCorrecaoAtr_Rec, 0) + ISNULL(r.VlJurosParc_Rec, 0) + " +
+            "ISNULL(r.VlJuros_Rec, 0) + ISNULL(r.VlMulta_Rec, 0) + ISNULL(r.VlAcres_Rec, 0) + ISNULL(r.VlTaxaBol_Rec, 0) - ISNULL(r.VlDesconto_Rec, 0))";
+
+        /// <summary>Runs sql, whose INTO names the table {0}, and returns that table's name.</summary>
+        static string Tabela(string sql, Dictionary<string, object> parametros)
+        {
+            string tabela = "##ParcelasTemp" + Guid.NewGuid().ToString("N");
+            using (var conexao = new SqlConnection(Conexao))
+            using (var comando = new SqlCommand(string.Format(sql, tabela), conexao))
+            {
+                foreach (var p in parametros)
+                    comando.Parameters.AddWithValue(p.Key, p.Value);
+                conexao.Open();
+                comando.ExecuteNonQuery();
+            }
+            return tabela;
+        }
+
+        /// <summary>The filter of the sales "empresa-obra/venda,…" on the columns given, each value a parameter.</summary>
+        static string Vendas(string vendas, string empresa, string obra, string venda, Dictionary<string, object> parametros)
+        {
+            return "(" + string.Join(" OR ", vendas.Split(',').Select((v, i) =>
+            {
+                string[] partes = v.Split('-', '/');
+                parametros["@e" + i] = int.Parse(partes[0]);
+                parametros["@o" + i] = partes[1];
+                parametros["@v" + i] = int.Parse(partes[2]);
+                return $"({empresa} = @e{i} AND {obra} = @o{i} AND {venda} = @v{i})";
+            })) + ")";
+        }
+
+        /// <summary>The filter leaving out the instalment types "'A', 'B'" on the column given, each a parameter.</summary>
+        static string TiposFora(string tipos, string coluna, Dictionary<string, object> parametros)
+        {
+            var lista = (tipos ?? "").Split(',').Select(t => t.Trim().Trim('\'')).Where(t => t != "").ToList();
+            for (int i = 0; i < lista.Count; i++)
+                parametros["@t" + i] = lista[i];
+            return lista.Count == 0 ? "" : $" AND {coluna} NOT IN ({string.Join(", ", lista.Select((t, i) => "@t" + i))})";
+        }
+
+        /// <summary>
+        /// Each sale's row (one for each of its units) of the paid-amounts statement at the view date: what was paid
+        /// before its year and in it, and what was owed at it (the open instalments and those paid after it), each
+        /// also without the cost instalments, with the company's, work's and unit's data.
+        /// </summary>
+        public string ConsultarValoresPagosIRPF(string strVendaObraEmpresa, string strDataVisao, string strTiposParcelas)
+        {
+            DateTime visao = DateTime.Parse(strDataVisao, new CultureInfo("pt-BR"));
+            var parametros = new Dictionary<string, object> { ["@inicio"] = new DateTime(visao.Year, 1, 1), ["@visao"] = visao };
+            string recebidas = "FROM Recebidas r WHERE r.Empresa_rec = v.Empresa_ven AND r.Obra_Rec = v.Obra_Ven AND r.NumVend_Rec = v.Num_Ven" +
+                TiposFora(strTiposParcelas, "r.Tipo_Rec", parametros);
+            string abertas = "FROM ContasReceber c WHERE c.Empresa_prc = v.Empresa_ven AND c.Obra_Prc = v.Obra_Ven AND c.NumVend_prc = v.Num_Ven" +
+                TiposFora(strTiposParcelas, "c.Tipo_Prc", parametros);
+            string Soma(string de, string condicao, string valor) => $"(SELECT ISNULL(SUM({valor}), 0) {de} AND {condicao})";
+            string devedor(string custas) => Soma(abertas, "1 = 1" + string.Format(custas, "c.NumCtp_prc"), "c.Valor_Prc") + " + " +
+                Soma(recebidas, "r.Data_Rec > @visao" + string.Format(custas, "r.NumCtp_Rec"), Pago);
+            string sql = "SELECT v.Empresa_ven AS Empresa_prc, v.Obra_Ven AS Obra_prc, v.Obra_Ven AS cod_obr, v.Num_Ven AS NumVend_prc, ISNULL(v.TipoVenda_Ven, 0) AS TipoVenda_ven, " +
+                "v.Data_Ven, v.ValorTot_Ven AS ValorProvisao_Ven, ISNULL(e.Desc_emp, '') AS Desc_emp, e.CGC_emp, e.IE_emp, e.InscrMunic_emp, ISNULL(e.Endereco_emp, '') AS Endereco_emp, " +
+                "ISNULL(e.Setor_emp, '') AS Setor_emp, ISNULL(e.Cidade_emp, '') AS Cidade_emp, ISNULL(e.UF_emp, '') AS UF_emp, ISNULL(e.CEP_emp, '') AS CEP_emp, o.Descr_obr AS descr_obr, " +
+                "ISNULL(i.Produto_Itv, 0) AS Produto, ISNULL(i.CodPerson_Itv, 0) AS CodPerson, u.Identificador_unid AS Identificador, " +
+                Soma(recebidas, "r.Data_Rec < @inicio", Pago) + " AS VlrPGExcAnterior, " +
+                Soma(recebidas, "r.Data_Rec >= @inicio AND r.Data_Rec <= @visao", Pago) + " AS VlrPGnoAnoBase, " +
+                devedor("") + " AS VlrSaldoDevedor, " +
+                Soma(recebidas, "r.Data_Rec < @inicio AND r.NumCtp_Rec IS NULL", Pago) + " AS VlrPGExcAnteriorSemCusta, " +
+                Soma(recebidas, "r.Data_Rec >= @inicio AND r.Data_Rec <= @visao AND r.NumCtp_Rec IS NULL", Pago) + " AS VlrPGnoAnoBaseSemCusta, " +
+                devedor(" AND {0} IS NULL") + " AS VlrSaldoDevedorSemCusta " +
+                "INTO {0} FROM Vendas v LEFT JOIN Empresas e ON e.Codigo_emp = v.Empresa_ven " +
+                "LEFT JOIN Obras o ON o.Empresa_obr = v.Empresa_ven AND o.Cod_obr = v.Obra_Ven " +
+                "LEFT JOIN ItensVenda i ON i.Empresa_itv = v.Empresa_ven AND i.Obra_Itv = v.Obra_Ven AND i.NumVend_Itv = v.Num_Ven " +
+                "LEFT JOIN UnidadePer u ON u.Empresa_unid = i.Empresa_itv AND u.Prod_unid = i.Produto_Itv AND u.NumPer_unid = i.CodPerson_Itv " +
+                "WHERE " + Vendas(strVendaObraEmpresa, "v.Empresa_ven", "v.Obra_Ven", "v.Num_Ven", parametros) + " ORDER BY v.Empresa_ven, v.Obra_Ven, v.Num_Ven";
+            return Tabela(sql, parametros);
+        }
+
+        /// <summary>
+        /// The instalments of the sales paid in the base year, each with its sale's key "empresa-obra-venda", its type's
+        /// description, due date, payment date and what it paid, in the order of the sales.
+        /// </summary>
+        public string MontaDadosParcelaRecebida(string CodigoEmpresaObraVenda, short intAnoBase, string strTiposParcelas)
+        {
+            var parametros = new Dictionary<string, object> { ["@ano"] = (int)intAnoBase };
+            string sql = "SELECT CAST(r.Empresa_rec AS VARCHAR(10)) + '-' + r.Obra_Rec + '-' + CAST(r.NumVend_Rec AS VARCHAR(10)) AS ChaveVenda, " +
+                "r.Tipo_Rec AS Tipo_prc, p.Descricao_par, r.NumParc_Rec AS NumParc_prc, r.DataVenci_Rec AS data_prc, r.Data_Rec AS dataPror_prc, " + Pago + " AS Valor_PrcVenda " +
+                "INTO {0} FROM Recebidas r LEFT JOIN Parcelas p ON p.Tipo_par = r.Tipo_Rec WHERE YEAR(r.Data_Rec) = @ano AND " +
+                Vendas(CodigoEmpresaObraVenda, "r.Empresa_rec", "r.Obra_Rec", "r.NumVend_Rec", parametros) + TiposFora(strTiposParcelas, "r.Tipo_Rec", parametros) +
+                " ORDER BY r.Empresa_rec, r.Obra_Rec, r.NumVend_Rec, r.Data_Rec";
+            return Tabela(sql, parametros);
+        }
+
+        public string ConsultarParcelasTitularIncluirSPC(short intAtrasoNouMaisDias, short intAtrasoNaNDiasInicio, short intAtrasoNaNDiasFim, short intMaiorAtrasoNDias, short intQtdeParcelasAtrasadas, bool blnfiltrarPorTitularPrincipal, string strTitular, string strEmpObr, bool blnNaoBuscaCustas)
+        {
+            throw new NotImplementedException("ConsultarParcelasTitularIncluirSPC");
+        }
+
+        public double InserirDescontoParcelaAntecipacao(double dblValorParc, DateTime dtCalculo, DateTime dtVencimento, DateTime dtInicioJuros, byte bytTipoCalc, double dblPorcVlrDesc, bool blnHabitaSe, string strObra, short intEmpresa)
+        {
+            throw new NotImplementedException("InserirDescontoParcelaAntecipacao");
+        }
+
+        public bool PreencherDadosRelatorioCorFin(int lngEmpresa, string strObra, int lngVenda, ref byte bytTipoIndice, DateTime dtmDataCalculo, DateTime dtmDataDaVenda, string strDataFinanciamento, double dblValorPreFinanciamento, ref Recordset rsRel)
+        {
+            throw new NotImplementedException("PreencherDadosRelatorioCorFin");
+        }
+
+        public string GerarRemessaCobrancaWebServer(object vetChavesParcelas, DateTime dtmDataCalculo, bool blnAntecipado, bool blnComReajuste, bool blnBoletoExpirado, byte bytBoletoCarne, bool blnBolSacadoDet, bool blnCarneTresVias, bool blnNaoValidarDados, bool blnResiduo, bool blnUsarPadraoBolAvuldo, bool blnAgruparParcelas, bool blnAgruparVendas, string strLocalArquivos, byte bytPropostaVenda, double dblValorParcial, int padraoCobranca, bool excluirBoletosExistentes, bool reaproveitarBoleto, double valTaxaBoletoReaproveitado)
+        {
+            throw new NotImplementedException("GerarRemessaCobrancaWebServer");
+        }
+
+        public string AlterarDataVencimentoBoleto(string seuNumeroBoleto, int lngBanco, int lngEmpresa, string strNovaDataVencimento)
+        {
+            throw new NotImplementedException("AlterarDataVencimentoBoleto");
+        }
+
+        public string PreencheVetRelCabecalho(string strEmpVenda, string strObra, string strNumVenda, bool blnNomeFantaisa)
+        {
+            throw new NotImplementedException("PreencheVetRelCabecalho");
+        }
+
+        public string ConsultarParcelasRelDemonstrativo(int lngEmpresa, string strObra, int lngNumVenda, string strTiposParcela, bool blnMostrarAPagar, bool blnPrincJuros, bool blnDescPorAdiantamento, bool blnAntecipacao, bool blnOcultaPrefCustas, DateTime dtDataCalculo, bool blnDtDeposito, bool blnOcultarPago, bool desconsiderarParcelasVendaCarteira)
+        {
+            throw new NotImplementedException("ConsultarParcelasRelDemonstrativo");
+        }
+    }
+
+    /// <summary>The component's instalment calculation: the members ParcelasTempProxy's requests reach.</summary>
+    public class CalculoVendasComponente
+    {
+    }
+}
