@@ -421,4 +421,16 @@ Public Class BoletoServicesTests
         Assert.Equal("""VENCE EM 10/05/2024""", api.Postar("BoletoServices/ObterMensagemDoBoleto",
             "{""seu_numero"":18600,""cod_banco"":18600,""cod_empresa"":18600,""carteira"":""17"",""instrucao"":""Vence em [Data de Vencimento]""}"))
     End Sub
+
+    ''' <summary>A slip's due date moved by the application server: the slip comes back, and is stored, with the new date.</summary>
+    <Fact>
+    Public Sub DataDeVencimentoDoBoletoAlteradaPeloServidorDeAplicacao()
+        api.Executar("INSERT INTO Boleto (SeuNum_Bol, Banco_Bol, ClienteVen_Bol, Empresa_bol, DataGera_bol, DataEmis_Bol, DataVenc_bol, ValDoc_Bol, NossoNum_Bol) " &
+                     "VALUES (32010, 32010, 32010, 32010, '2024-01-05', '2024-01-05', '2024-02-10', 250.75, '14/032010')")
+
+        Dim texto = api.ComServidorDeAplicacao(Function() api.Postar("BoletoServices/AlterarDataVencimento", "{""seuNumero"":32010,""codBanco"":32010,""codEmpresa"":32010,""novaDataVenc"":""2024-03-15""}"))
+
+        Assert.Equal(New Date(2024, 3, 15), JObject.Parse(texto).Value(Of Date)("dataVencimento"))
+        Assert.Equal(New Date(2024, 3, 15), CDate(api.Executar("SELECT DataVenc_bol FROM Boleto WHERE SeuNum_Bol = 32010 AND Banco_Bol = 32010")))
+    End Sub
 End Class

@@ -44,4 +44,21 @@ Public Class RelatorioIRPFTests
             Assert.Contains(valor, pdf)
         Next
     End Sub
+
+    ''' <summary>The data of the paid-amounts statement at a view date, from the application server: each sale's amounts and its instalments paid in the year.</summary>
+    <Fact>
+    Public Sub DadosDoDemonstrativoIRPFTrazemOsValoresPagos()
+        api.Executar("INSERT INTO Empresas (Codigo_emp, Desc_emp) VALUES (32002, 'Construtora 32002')")
+        api.Executar("INSERT INTO Vendas (Empresa_ven, Obra_Ven, Num_Ven, Data_Ven) VALUES (32002, 'IR02', 32002, '2021-03-10')")
+        api.Executar("INSERT INTO Pessoas (Cod_pes, Nome_pes, Tipo_pes) VALUES (32002, 'Caio 32002', 0)")
+        api.Executar("INSERT INTO VendaClientes (Empresa_cven, Obra_CVen, Num_CVen, Cliente_CVen, Tipo_Cven, PorcTitular_Cven) VALUES (32002, 'IR02', 32002, 32002, 0, 100)")
+        api.Executar("INSERT INTO Recebidas (Empresa_rec, Obra_Rec, NumVend_Rec, NumParc_Rec, Tipo_Rec, NumParcGer_Rec, Data_Rec, DataVenci_Rec, Valor_Rec) VALUES " &
+            "(32002, 'IR02', 32002, 1, 'P', 1, '2023-06-10', '2023-06-10', 700), (32002, 'IR02', 32002, 2, 'P', 1, '2023-07-10', '2023-07-10', 800)")
+
+        Dim texto = api.ComServidorDeAplicacao(Function() api.Postar("RelatorioIRPF/ConsultarDadosDemonstrativoValoresPagosIPRF", "{""vendasobras_empresas"":[[32002,""IR02"",32002]],""data_visao"":""2023-12-31"",""tipos_parcelas"":""""}"))
+        ' Each table's first row gives its column types.
+        Dim tabelas = JArray.Parse(texto).Cast(Of JObject)().SelectMany(Function(t) t.Properties()).ToDictionary(Function(t) t.Name, Function(t) t.Value.Skip(1))
+        Assert.Equal(1500D, tabelas("Parcelas").Single().Value(Of Decimal)("VlrPGnoAnoBase"))
+        Assert.Equal({700D, 800D}, tabelas("parcelasrecebidas").Select(Function(p) p.Value(Of Decimal)("Valor_PrcVenda")))
+    End Sub
 End Class

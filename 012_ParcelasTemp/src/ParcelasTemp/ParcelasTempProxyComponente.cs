@@ -127,9 +127,22 @@ namespace ParcelasTemp
             throw new NotImplementedException("GerarRemessaCobrancaWebServer");
         }
 
+        /// <summary>
+        /// Moves the slip's due date to the new one (the date as text, as the request carries it): "[True,]", or
+        /// "[False,message]" when the company holds no such slip.
+        /// </summary>
         public string AlterarDataVencimentoBoleto(string seuNumeroBoleto, int lngBanco, int lngEmpresa, string strNovaDataVencimento)
         {
-            throw new NotImplementedException("AlterarDataVencimentoBoleto");
+            using (var conexao = new SqlConnection(Conexao))
+            using (var comando = new SqlCommand("UPDATE Boleto SET DataVenc_bol = @data WHERE SeuNum_Bol = @seuNumero AND Banco_Bol = @banco AND Empresa_bol = @empresa", conexao))
+            {
+                comando.Parameters.AddWithValue("@data", DateTime.Parse(strNovaDataVencimento, new CultureInfo("pt-BR")));
+                comando.Parameters.AddWithValue("@seuNumero", long.Parse(seuNumeroBoleto));
+                comando.Parameters.AddWithValue("@banco", lngBanco);
+                comando.Parameters.AddWithValue("@empresa", lngEmpresa);
+                conexao.Open();
+                return comando.ExecuteNonQuery() > 0 ? "[True,]" : $"[False,Boleto {seuNumeroBoleto} do banco {lngBanco} não encontrado na empresa {lngEmpresa}.]";
+            }
         }
 
         public string PreencheVetRelCabecalho(string strEmpVenda, string strObra, string strNumVenda, bool blnNomeFantaisa)
