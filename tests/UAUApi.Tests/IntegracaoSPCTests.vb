@@ -202,4 +202,25 @@ Public Class IntegracaoSPCTests
         Assert.Equal({21110}, parcelas(True))
         Assert.Equal({21110, 21111}, parcelas(False).OrderBy(Function(n) n))
     End Sub
+
+    ''' <summary>
+    ''' The instalments of the sales' holders to include in SPC, from the application server: those overdue the days asked
+    ''' or more and not in SPC already; one overdue fewer days, one not due and one already sent are left out.
+    ''' </summary>
+    <Fact>
+    Public Sub ParcelasParaIncluirNoSPCAtrasadasENaoEnviadas()
+        Dim dia = Function(dias As Integer) Date.Today.AddDays(-dias).ToString("yyyy-MM-dd")
+        api.Executar("INSERT INTO Pessoas (Cod_pes, Nome_pes) VALUES (32020, 'Titular 32020')")
+        api.Executar("INSERT INTO Vendas (Empresa_ven, Obra_Ven, Num_Ven, Cliente_Ven) VALUES (32020, 'SI32', 32020, 32020)")
+        api.Executar("INSERT INTO VendaClientes (Empresa_cven, Obra_CVen, Num_CVen, Cliente_CVen, Tipo_Cven) VALUES (32020, 'SI32', 32020, 32020, 0)")
+        api.Executar($"INSERT INTO ContasReceber (Empresa_prc, Obra_Prc, NumVend_prc, NumParc_Prc, Tipo_Prc, NumParcGer_Prc, Data_Prc, Valor_Prc) VALUES " &
+            $"(32020, 'SI32', 32020, 1, 'P', 1, '{dia(90)}', 510), (32020, 'SI32', 32020, 2, 'P', 1, '{dia(60)}', 520), (32020, 'SI32', 32020, 3, 'P', 1, '{dia(10)}', 530), (32020, 'SI32', 32020, 4, 'P', 1, '{dia(-20)}', 540)")
+        api.Executar($"INSERT INTO SPCSerasa (Num_spc, Empresa_spc, Obra_spc, NumVen_spc, TipoPar_spc, NumParc_spc, NumParcGer_spc, ValParc_spc, CodPes_spc, Status_spc, EnviadoPara_spc, DataVenc_spc) VALUES " &
+            $"(32020, 32020, 'SI32', 32020, 'P', 1, 1, 510, 32020, 0, 0, '{dia(90)}')")
+
+        Dim parcelas = api.ComServidorDeAplicacao(Function() Linhas("ConsultarParcelasTitularRemessaIncluirSPC", "{""atrasonoumais_dias"":30,""atrasonandias_inicio"":0,""atrasonandias_fim"":0,""maioratrason_dias"":0," &
+            """qtdeparcelas_atrasadas"":0,""filtrar_portitular_principal"":true,""lista_titular"":""32020"",""listaemp_obr"":""32020|SI32"",""naobuscar_custas"":false}").ToList())
+
+        Assert.Equal({"2 520 60 Titular 32020"}, parcelas.Select(Function(p) $"{p("numParc")} {CDec(p("ValParc"))} {p("DiasAtraso")} {p("NomeTitular")}"))
+    End Sub
 End Class

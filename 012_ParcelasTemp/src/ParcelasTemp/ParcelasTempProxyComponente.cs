@@ -107,9 +107,36 @@ namespace ParcelasTemp
             return Tabela(sql, parametros);
         }
 
+        /// <summary>
+        /// The open instalments overdue today of the sales' holders (the sale's own client only, when so asked) not in
+        /// SPC already, by how overdue they are (N days or more; from N to M days), by the sale's largest delay and count
+        /// of overdue instalments, of the holders and the works ('empresa|obra,…') listed, the cost instalments left out
+        /// when so asked (a 0 or an empty list filters nothing).
+        /// </summary>
         public string ConsultarParcelasTitularIncluirSPC(short intAtrasoNouMaisDias, short intAtrasoNaNDiasInicio, short intAtrasoNaNDiasFim, short intMaiorAtrasoNDias, short intQtdeParcelasAtrasadas, bool blnfiltrarPorTitularPrincipal, string strTitular, string strEmpObr, bool blnNaoBuscaCustas)
         {
-            throw new NotImplementedException("ConsultarParcelasTitularIncluirSPC");
+            var parametros = new Dictionary<string, object> { ["@hoje"] = DateTime.Today, ["@titulares"] = strTitular ?? "", ["@empObr"] = strEmpObr ?? "",
+                ["@atrasoMinimo"] = (int)intAtrasoNouMaisDias, ["@atrasoInicio"] = (int)intAtrasoNaNDiasInicio, ["@atrasoFim"] = (int)intAtrasoNaNDiasFim,
+                ["@maiorAtraso"] = (int)intMaiorAtrasoNDias, ["@atrasadas"] = (int)intQtdeParcelasAtrasadas };
+            string daVenda = "FROM ContasReceber a WHERE a.Empresa_prc = c.Empresa_prc AND a.Obra_Prc = c.Obra_Prc AND a.NumVend_prc = c.NumVend_prc AND a.Data_Prc < @hoje";
+            string filtro = (intAtrasoNouMaisDias > 0 ? " AND DATEDIFF(day, c.Data_Prc, @hoje) >= @atrasoMinimo" : "") +
+                (intAtrasoNaNDiasFim > 0 ? " AND DATEDIFF(day, c.Data_Prc, @hoje) BETWEEN @atrasoInicio AND @atrasoFim" : "") +
+                (intMaiorAtrasoNDias > 0 ? $" AND (SELECT MAX(DATEDIFF(day, a.Data_Prc, @hoje)) {daVenda}) >= @maiorAtraso" : "") +
+                (intQtdeParcelasAtrasadas > 0 ? $" AND (SELECT COUNT(*) {daVenda}) >= @atrasadas" : "") +
+                (blnfiltrarPorTitularPrincipal ? " AND vc.Cliente_CVen = v.Cliente_Ven" : "") +
+                (string.IsNullOrEmpty(strTitular) ? "" : " AND vc.Cliente_CVen IN (SELECT CAST(value AS INT) FROM STRING_SPLIT(@titulares, ','))") +
+                (string.IsNullOrEmpty(strEmpObr) ? "" : " AND EXISTS (SELECT 1 FROM fn_ListEmpObr(@empObr, ',') eo WHERE eo.Empresa = c.Empresa_prc AND eo.Obra = c.Obra_Prc)") +
+                (blnNaoBuscaCustas ? " AND c.NumCtp_prc IS NULL" : "");
+            string sql = "SELECT c.Empresa_prc AS Empresa, c.Obra_Prc AS Obra, c.NumVend_prc AS NumVen, c.Tipo_Prc AS TipoPar, p.Descricao_par, c.NumParc_Prc AS numParc, " +
+                "c.NumParcGer_Prc AS NumParcGer, c.Valor_Prc AS ValParc, c.Data_Prc AS DataVenc, DATEDIFF(day, c.Data_Prc, @hoje) AS DiasAtraso, " +
+                "vc.Cliente_CVen AS CodPes, pe.Nome_pes AS NomeTitular, pe.Cpf_pes INTO {0} FROM ContasReceber c " +
+                "INNER JOIN Vendas v ON v.Empresa_ven = c.Empresa_prc AND v.Obra_Ven = c.Obra_Prc AND v.Num_Ven = c.NumVend_prc " +
+                "INNER JOIN VendaClientes vc ON vc.Empresa_cven = c.Empresa_prc AND vc.Obra_CVen = c.Obra_Prc AND vc.Num_CVen = c.NumVend_prc AND vc.Tipo_Cven = 0 " +
+                "LEFT JOIN Pessoas pe ON pe.Cod_pes = vc.Cliente_CVen LEFT JOIN Parcelas p ON p.Tipo_par = c.Tipo_Prc " +
+                "WHERE c.Data_Prc < @hoje AND NOT EXISTS (SELECT 1 FROM SPCSerasa s WHERE s.Empresa_spc = c.Empresa_prc AND s.Obra_spc = c.Obra_Prc AND s.NumVen_spc = c.NumVend_prc " +
+                "AND s.TipoPar_spc = c.Tipo_Prc AND s.NumParc_spc = c.NumParc_Prc AND s.NumParcGer_spc = c.NumParcGer_Prc AND s.CodPes_spc = vc.Cliente_CVen AND s.Status_spc = 0)" + filtro +
+                " ORDER BY c.Empresa_prc, c.Obra_Prc, c.NumVend_prc, c.Data_Prc";
+            return Tabela(sql, parametros);
         }
 
         public double InserirDescontoParcelaAntecipacao(double dblValorParc, DateTime dtCalculo, DateTime dtVencimento, DateTime dtInicioJuros, byte bytTipoCalc, double dblPorcVlrDesc, bool blnHabitaSe, string strObra, short intEmpresa)
