@@ -172,14 +172,70 @@ namespace ParcelasTemp
             }
         }
 
-        public string PreencheVetRelCabecalho(string strEmpVenda, string strObra, string strNumVenda, bool blnNomeFantaisa)
+        static readonly CultureInfo Cultura = new CultureInfo("pt-BR");
+
+        /// <summary>A value as the callers read it: numbers and dates as pt-BR text, an empty text for none.</summary>
+        static string Texto(object valor) =>
+            valor is DBNull || valor == null ? "" : valor is DateTime data ? data.ToString("dd/MM/yyyy") : Convert.ToString(valor, Cultura);
+
+        /// <summary>Rows of sql, each its columns' values as text joined by "¬", joined by "!".</summary>
+        static string Linhas(string sql, Dictionary<string, object> parametros)
         {
-            throw new NotImplementedException("PreencheVetRelCabecalho");
+            var linhas = new List<string>();
+            using (var conexao = new SqlConnection(Conexao))
+            using (var comando = new SqlCommand(sql, conexao))
+            {
+                foreach (var p in parametros)
+                    comando.Parameters.AddWithValue(p.Key, p.Value);
+                conexao.Open();
+                using (var leitor = comando.ExecuteReader())
+                    while (leitor.Read())
+                        linhas.Add(string.Join("¬", Enumerable.Range(0, leitor.FieldCount).Select(i => Texto(leitor.GetValue(i)))));
+            }
+            return string.Join("!", linhas);
         }
 
+        /// <summary>
+        /// The sale's header: its main client (the trade name when asked and held), number, date, work, company, type,
+        /// value and status, and the client's main address and home, mobile and work phones.
+        /// </summary>
+        public string PreencheVetRelCabecalho(string strEmpVenda, string strObra, string strNumVenda, bool blnNomeFantaisa)
+        {
+            string fone(int tipo) => $"(SELECT MIN(ISNULL(t.Ddd_tel, '') + t.Fone_tel) FROM PesTel t WHERE t.Pes_tel = v.Cliente_Ven AND t.Tipo_tel = {tipo})";
+            string sql = "SELECT " + (blnNomeFantaisa ? "ISNULL(NULLIF(p.NomeFant_Pes, ''), p.Nome_pes)" : "p.Nome_pes") + ", v.Num_Ven, v.Data_Ven, v.Obra_Ven, v.Empresa_ven, " +
+                "ISNULL(v.TipoVenda_Ven, 0), ISNULL(v.ValorTot_Ven, 0), v.Status_Ven, e.Endereco_pend, e.NumEnd_pend, e.Bairro_pend, e.Cidade_pend, e.UF_pend, e.CEP_pend, " +
+                fone(0) + ", " + fone(2) + ", " + fone(1) + " FROM Vendas v LEFT JOIN Pessoas p ON p.Cod_pes = v.Cliente_Ven " +
+                "LEFT JOIN PesEndereco e ON e.CodPes_pend = v.Cliente_Ven AND e.Tipo_pend = 0 WHERE v.Empresa_ven = @empresa AND v.Obra_Ven = @obra AND v.Num_Ven = @venda";
+            return Linhas(sql, new Dictionary<string, object> { ["@empresa"] = int.Parse(strEmpVenda), ["@obra"] = strObra, ["@venda"] = int.Parse(strNumVenda) });
+        }
+
+        /// <summary>
+        /// The sale's instalments for its statement: those paid (origin 1, with their payment date, what each part paid and
+        /// the total) unless left out, and those to pay (origin 0) when asked, the types listed left out, each with its
+        /// type's description and its company's name, in the order of their due dates.
+        /// </summary>
         public string ConsultarParcelasRelDemonstrativo(int lngEmpresa, string strObra, int lngNumVenda, string strTiposParcela, bool blnMostrarAPagar, bool blnPrincJuros, bool blnDescPorAdiantamento, bool blnAntecipacao, bool blnOcultaPrefCustas, DateTime dtDataCalculo, bool blnDtDeposito, bool blnOcultarPago, bool desconsiderarParcelasVendaCarteira)
         {
-            throw new NotImplementedException("ConsultarParcelasRelDemonstrativo");
+            var parametros = new Dictionary<string, object> { ["@empresa"] = lngEmpresa, ["@obra"] = strObra, ["@venda"] = lngNumVenda };
+            string juntar = "LEFT JOIN Parcelas p ON p.Tipo_par = {0}.Tipo_{1} LEFT JOIN Empresas e ON e.Codigo_emp = {0}.Empresa_{1} ";
+            var partes = new List<string>();
+            if (!blnOcultarPago)
+                partes.Add("SELECT 0, r.Tipo_Rec, r.NumParc_Rec, ISNULL(r.TotParc_Rec, 0), r.DataVenci_Rec, ISNULL(r.Valor_Rec, 0), r.Data_Rec, ISNULL(r.Valor_Rec, 0), " +
+                    "ISNULL(r.VlJurosParc_Rec, 0), ISNULL(r.VlCorrecao_Rec, 0), ISNULL(r.VlMulta_Rec, 0), ISNULL(r.VlJuros_Rec, 0), ISNULL(r.VlAcres_Rec, 0), " +
+                    "ISNULL(r.VlDesconto_Rec, 0), ISNULL(r.ValorResiduo_Rec, 0), r.IdxReaj_Rec, ISNULL(r.VlrDescAdiant_Rec, 0), ISNULL(r.VlCorrecaoAtr_Rec, 0), " +
+                    "ISNULL(r.VlTaxaBol_Rec, 0), " + Pago + ", '', '', p.Descricao_par, ISNULL(r.TotParcGrupo_rec, 0), '', r.Empresa_rec, r.Obra_Rec, r.NumVend_Rec, 1, " +
+                    "NULL, '', NULL, e.Desc_emp, r.DataVenci_Rec AS Vencimento FROM Recebidas r " + string.Format(juntar, "r", "Rec") +
+                    "WHERE r.Empresa_rec = @empresa AND r.Obra_Rec = @obra AND r.NumVend_Rec = @venda" + TiposFora(strTiposParcela, "r.Tipo_Rec", parametros));
+            if (blnMostrarAPagar)
+                partes.Add("SELECT 0, c.Tipo_Prc, c.NumParc_Prc, ISNULL(c.TotParc_Prc, 0), c.Data_Prc, ISNULL(c.Valor_Prc, 0), NULL, ISNULL(c.Valor_Prc, 0), 0, 0, 0, 0, 0, 0, " +
+                    "ISNULL(c.ValorResiduo_Prc, 0), c.IdxReaj_Prc, 0, 0, 0, 0, '', '', p.Descricao_par, ISNULL(c.TotParcGrupo_prc, 0), '', c.Empresa_prc, c.Obra_Prc, c.NumVend_prc, 0, " +
+                    "c.DataPror_Prc, '', NULL, e.Desc_emp, c.Data_Prc AS Vencimento FROM ContasReceber c " + string.Format(juntar, "c", "Prc") +
+                    "WHERE c.Empresa_prc = @empresa AND c.Obra_Prc = @obra AND c.NumVend_prc = @venda" + TiposFora(strTiposParcela, "c.Tipo_Prc", parametros));
+            // The last column only orders the rows.
+            if (partes.Count == 0)
+                return "";
+            string linhas = Linhas(string.Join(" UNION ALL ", partes) + " ORDER BY Vencimento", parametros);
+            return linhas == "" ? "" : string.Join("!", linhas.Split('!').Select(l => l.Substring(0, l.LastIndexOf('¬'))));
         }
     }
 
