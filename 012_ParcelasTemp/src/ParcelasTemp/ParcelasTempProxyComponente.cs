@@ -17,22 +17,31 @@ namespace ParcelasTemp
     {
         public static string Conexao = ConfigurationManager.AppSettings["UAUConnection"];
 
+        /// <summary>The culture of the dates and numbers the callers send and read as text.</summary>
+        static readonly CultureInfo Cultura = new CultureInfo("pt-BR");
+
         /// <summary>What an instalment received paid: its value with its additions, less its discount.</summary>
         const string Pago = "(ISNULL(r.Valor_Rec, 0) + ISNULL(r.VlCorrecao_Rec, 0) + ISNULL(r.VlCorrecaoAtr_Rec, 0) + ISNULL(r.VlJurosParc_Rec, 0) + " +
             "ISNULL(r.VlJuros_Rec, 0) + ISNULL(r.VlMulta_Rec, 0) + ISNULL(r.VlAcres_Rec, 0) + ISNULL(r.VlTaxaBol_Rec, 0) - ISNULL(r.VlDesconto_Rec, 0))";
+
+        /// <summary>What executar makes of the command of sql with its parameters, on an open connection.</summary>
+        static T Executar<T>(string sql, Dictionary<string, object> parametros, Func<SqlCommand, T> executar)
+        {
+            using (var conexao = new SqlConnection(Conexao))
+            using (var comando = new SqlCommand(sql, conexao))
+            {
+                foreach (var p in parametros)
+                    comando.Parameters.AddWithValue(p.Key, p.Value);
+                conexao.Open();
+                return executar(comando);
+            }
+        }
 
         /// <summary>Runs sql, whose INTO names the table {0}, and returns that table's name.</summary>
         static string Tabela(string sql, Dictionary<string, object> parametros)
         {
             string tabela = "##ParcelasTemp" + Guid.NewGuid().ToString("N");
-            using (var conexao = new SqlConnection(Conexao))
-            using (var comando = new SqlCommand(string.Format(sql, tabela), conexao))
-            {
-                foreach (var p in parametros)
-                    comando.Parameters.AddWithValue(p.Key, p.Value);
-                conexao.Open();
-                comando.ExecuteNonQuery();
-            }
+            Executar(string.Format(sql, tabela), parametros, c => c.ExecuteNonQuery());
             return tabela;
         }
 
@@ -65,7 +74,7 @@ namespace ParcelasTemp
         /// </summary>
         public string ConsultarValoresPagosIRPF(string strVendaObraEmpresa, string strDataVisao, string strTiposParcelas)
         {
-            DateTime visao = DateTime.Parse(strDataVisao, new CultureInfo("pt-BR"));
+            DateTime visao = DateTime.Parse(strDataVisao, Cultura);
             var parametros = new Dictionary<string, object> { ["@inicio"] = new DateTime(visao.Year, 1, 1), ["@visao"] = visao };
             string recebidas = "FROM Recebidas r WHERE r.Empresa_rec = v.Empresa_ven AND r.Obra_Rec = v.Obra_Ven AND r.NumVend_Rec = v.Num_Ven" +
                 TiposFora(strTiposParcelas, "r.Tipo_Rec", parametros);
@@ -160,19 +169,11 @@ namespace ParcelasTemp
         /// </summary>
         public string AlterarDataVencimentoBoleto(string seuNumeroBoleto, int lngBanco, int lngEmpresa, string strNovaDataVencimento)
         {
-            using (var conexao = new SqlConnection(Conexao))
-            using (var comando = new SqlCommand("UPDATE Boleto SET DataVenc_bol = @data WHERE SeuNum_Bol = @seuNumero AND Banco_Bol = @banco AND Empresa_bol = @empresa", conexao))
-            {
-                comando.Parameters.AddWithValue("@data", DateTime.Parse(strNovaDataVencimento, new CultureInfo("pt-BR")));
-                comando.Parameters.AddWithValue("@seuNumero", long.Parse(seuNumeroBoleto));
-                comando.Parameters.AddWithValue("@banco", lngBanco);
-                comando.Parameters.AddWithValue("@empresa", lngEmpresa);
-                conexao.Open();
-                return comando.ExecuteNonQuery() > 0 ? "[True,]" : $"[False,Boleto {seuNumeroBoleto} do banco {lngBanco} não encontrado na empresa {lngEmpresa}.]";
-            }
+            var parametros = new Dictionary<string, object> { ["@data"] = DateTime.Parse(strNovaDataVencimento, Cultura), ["@seuNumero"] = long.Parse(seuNumeroBoleto),
+                ["@banco"] = lngBanco, ["@empresa"] = lngEmpresa };
+            int alterados = Executar("UPDATE Boleto SET DataVenc_bol = @data WHERE SeuNum_Bol = @seuNumero AND Banco_Bol = @banco AND Empresa_bol = @empresa", parametros, c => c.ExecuteNonQuery());
+            return alterados > 0 ? "[True,]" : $"[False,Boleto {seuNumeroBoleto} do banco {lngBanco} não encontrado na empresa {lngEmpresa}.]";
         }
-
-        static readonly CultureInfo Cultura = new CultureInfo("pt-BR");
 
         /// <summary>A value as the callers read it: numbers and dates as pt-BR text, an empty text for none.</summary>
         static string Texto(object valor) =>
@@ -181,18 +182,14 @@ namespace ParcelasTemp
         /// <summary>Rows of sql, each its columns' values as text joined by "¬", joined by "!".</summary>
         static string Linhas(string sql, Dictionary<string, object> parametros)
         {
-            var linhas = new List<string>();
-            using (var conexao = new SqlConnection(Conexao))
-            using (var comando = new SqlCommand(sql, conexao))
+            return Executar(sql, parametros, c =>
             {
-                foreach (var p in parametros)
-                    comando.Parameters.AddWithValue(p.Key, p.Value);
-                conexao.Open();
-                using (var leitor = comando.ExecuteReader())
+                var linhas = new List<string>();
+                using (var leitor = c.ExecuteReader())
                     while (leitor.Read())
                         linhas.Add(string.Join("¬", Enumerable.Range(0, leitor.FieldCount).Select(i => Texto(leitor.GetValue(i)))));
-            }
-            return string.Join("!", linhas);
+                return string.Join("!", linhas);
+            });
         }
 
         /// <summary>
@@ -239,7 +236,10 @@ namespace ParcelasTemp
         }
     }
 
-    /// <summary>The component's instalment calculation: the members ParcelasTempProxy's requests reach.</summary>
+    /// <summary>
+    /// The component's instalment calculation, bound late: none of its members stands here yet, so a request for one
+    /// answers that the member is missing.
+    /// </summary>
     public class CalculoVendasComponente
     {
     }
