@@ -5,7 +5,7 @@ namespace ParcelasTemp
 {
     /// <summary>
     /// Coclass interface of the component's environment: "new AmbienteUAU()" creates the coclass
-    /// through COM.
+    /// AmbienteUAUClass.
     /// </summary>
     [ComImport]
     [Guid("B63B904C-53FB-49EF-B782-8C56678C78AF")]

@@ -7,7 +7,7 @@ namespace ParcelasTemp
 {
     /// <summary>
     /// Coclass interface of the component's work space: "new VendasWorkSpace()" creates the
-    /// coclass through COM.
+    /// coclass VendasWorkSpaceClass.
     /// </summary>
     [ComImport]
     [Guid("0427D77F-023F-4AEB-99D3-075839A83B12")]
