@@ -924,11 +924,11 @@ Public Class PessoasTests
     <Fact>
     Public Sub RecuperaCredenciaisPorEmail()
         api.ContaDeEmail(ApiFixture.Usuario)
-        api.Executar("INSERT INTO Pessoas (Cod_pes, Nome_pes, Login_pes, Senha_pes, Email_pes) VALUES (66010, 'Cliente 66010', 'cli66010', '', 'cli66010@example.com')")
+        api.Executar("INSERT INTO Pessoas (Cod_pes, Nome_pes, Login_pes, Senha_pes, Email_pes) VALUES (66019, 'Cliente 66019', 'cli66019', '', 'cli66019@example.com')")
 
-        Assert.Contains("Foi enviado um e-mail com suas credenciais.", api.Postar("Pessoas/RecuperarCredenciaisUAUWeb", "{""Login"":""cli66010""}"))
-        Dim email = api.EmailRecebido("cli66010@example.com")
+        Assert.Contains("Foi enviado um e-mail com suas credenciais.", api.Postar("Pessoas/RecuperarCredenciaisUAUWeb", "{""Login"":""cli66019""}"))
+        Dim email = api.EmailRecebido("cli66019@example.com")
         Assert.Equal("Recuperação de Senha UAUWeb", email?.Subject)
-        Assert.Contains("Login: cli66010", email.HtmlBody)
+        Assert.Contains("Login: cli66019", email.HtmlBody)
     End Sub
 End Class
