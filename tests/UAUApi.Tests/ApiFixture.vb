@@ -224,6 +224,8 @@ Public Class ApiFixture
         Executar("INSERT INTO ConfigAvaliacaoAtendimento (Num_caa, UsrAlt_caa, Mensagem_caa, AtInat_caa, DataAlt_caa) SELECT 1, 'TESTES', '{\rtf1\ansi Atendimento $#Atendimento#$ encerrado.\par}', 0, '2026-01-01' " &
                  "WHERE NOT EXISTS (SELECT 1 FROM ConfigAvaliacaoAtendimento)")
     End Sub
+
+    ''' <summary>
     ''' Starts the application server (012's ParcelasTempProxy) on the port the site's settings name, on the stand-in's
     ''' database, from a folder of its own whose configuration names both, for the time of acao (it stops itself 30
     ''' seconds after it starts); acao's result.

@@ -9,9 +9,7 @@ Public Class AtualizacaoAutomaticaTests
     ''' <summary>Each test starts the support site's stand-in on the port the site's settings name, with no users.</summary>
     Public Sub New(api As ApiFixture)
         Me.api = api
-        site = ApiFixture.Iniciar(IO.Path.Combine(IO.Path.GetDirectoryName(GetType(ApiFixture).Assembly.Location), "..", "..", "..", "..",
-            "stubs", "SupportSite", "bin", "Release", "SupportSite.exe"), $"--port {api.PortaSite}")
-        ApiFixture.Aguardar(api.PortaSite, "the support site stand-in")
+        site = ApiFixture.IniciarStandIn("SupportSite", "SupportSite.exe", api.PortaSite)
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose

@@ -217,22 +217,18 @@ namespace ParcelasTemp
             string juntar = "LEFT JOIN Parcelas p ON p.Tipo_par = {0}.Tipo_{1} LEFT JOIN Empresas e ON e.Codigo_emp = {0}.Empresa_{1} ";
             var partes = new List<string>();
             if (!blnOcultarPago)
-                partes.Add("SELECT 0, r.Tipo_Rec, r.NumParc_Rec, ISNULL(r.TotParc_Rec, 0), r.DataVenci_Rec, ISNULL(r.Valor_Rec, 0), r.Data_Rec, ISNULL(r.Valor_Rec, 0), " +
+                partes.Add("SELECT 0, r.Tipo_Rec, r.NumParc_Rec, ISNULL(r.TotParc_Rec, 0), r.DataVenci_Rec AS Vencimento, ISNULL(r.Valor_Rec, 0), r.Data_Rec, ISNULL(r.Valor_Rec, 0), " +
                     "ISNULL(r.VlJurosParc_Rec, 0), ISNULL(r.VlCorrecao_Rec, 0), ISNULL(r.VlMulta_Rec, 0), ISNULL(r.VlJuros_Rec, 0), ISNULL(r.VlAcres_Rec, 0), " +
                     "ISNULL(r.VlDesconto_Rec, 0), ISNULL(r.ValorResiduo_Rec, 0), r.IdxReaj_Rec, ISNULL(r.VlrDescAdiant_Rec, 0), ISNULL(r.VlCorrecaoAtr_Rec, 0), " +
                     "ISNULL(r.VlTaxaBol_Rec, 0), " + Pago + ", '', '', p.Descricao_par, ISNULL(r.TotParcGrupo_rec, 0), '', r.Empresa_rec, r.Obra_Rec, r.NumVend_Rec, 1, " +
-                    "NULL, '', NULL, e.Desc_emp, r.DataVenci_Rec AS Vencimento FROM Recebidas r " + string.Format(juntar, "r", "Rec") +
+                    "NULL, '', NULL, e.Desc_emp FROM Recebidas r " + string.Format(juntar, "r", "Rec") +
                     "WHERE r.Empresa_rec = @empresa AND r.Obra_Rec = @obra AND r.NumVend_Rec = @venda" + TiposFora(strTiposParcela, "r.Tipo_Rec", parametros));
             if (blnMostrarAPagar)
-                partes.Add("SELECT 0, c.Tipo_Prc, c.NumParc_Prc, ISNULL(c.TotParc_Prc, 0), c.Data_Prc, ISNULL(c.Valor_Prc, 0), NULL, ISNULL(c.Valor_Prc, 0), 0, 0, 0, 0, 0, 0, " +
+                partes.Add("SELECT 0, c.Tipo_Prc, c.NumParc_Prc, ISNULL(c.TotParc_Prc, 0), c.Data_Prc AS Vencimento, ISNULL(c.Valor_Prc, 0), NULL, ISNULL(c.Valor_Prc, 0), 0, 0, 0, 0, 0, 0, " +
                     "ISNULL(c.ValorResiduo_Prc, 0), c.IdxReaj_Prc, 0, 0, 0, 0, '', '', p.Descricao_par, ISNULL(c.TotParcGrupo_prc, 0), '', c.Empresa_prc, c.Obra_Prc, c.NumVend_prc, 0, " +
-                    "c.DataPror_Prc, '', NULL, e.Desc_emp, c.Data_Prc AS Vencimento FROM ContasReceber c " + string.Format(juntar, "c", "Prc") +
+                    "c.DataPror_Prc, '', NULL, e.Desc_emp FROM ContasReceber c " + string.Format(juntar, "c", "Prc") +
                     "WHERE c.Empresa_prc = @empresa AND c.Obra_Prc = @obra AND c.NumVend_prc = @venda" + TiposFora(strTiposParcela, "c.Tipo_Prc", parametros));
-            // The last column only orders the rows.
-            if (partes.Count == 0)
-                return "";
-            string linhas = Linhas(string.Join(" UNION ALL ", partes) + " ORDER BY Vencimento", parametros);
-            return linhas == "" ? "" : string.Join("!", linhas.Split('!').Select(l => l.Substring(0, l.LastIndexOf('¬'))));
+            return partes.Count == 0 ? "" : Linhas(string.Join(" UNION ALL ", partes) + " ORDER BY Vencimento", parametros);
         }
     }
 
