@@ -2,7 +2,7 @@
 # Starts UAUApi as the README says: the SQL Server stand-in on 127.0.0.1:1433 with the product's schema
 # (078_TalledexUAURepositorio/src/Schema.sql, kept in out/uau.db), the stand-ins of the outside servers the API's
 # settings name (README, "Servers that can't be had here"), then the web host serving out/UAUApi (made by build.sh)
-# on 127.0.0.1:9000. Ctrl-C stops them all.
+# on 127.0.0.1:9000, with an X display started for it when there is none. Ctrl-C stops them all.
 set -euo pipefail
 cd "$(dirname "$0")"
 mkdir -p out/s3 out/correio
@@ -18,6 +18,9 @@ iniciar() {
     sleep 0.2
   done
 }
+# An X display for the site when there is none (display.sh): the contract and mail routes fill RTF in WinForms controls.
+. ./display.sh
+[ -z "$xvfb_pid" ] || servidores+=($xvfb_pid)
 iniciar sqlserver 1433 mono stubs/SqlServerStandIn/bin/Release/SqlServerStandIn.exe --port 1433 \
   --schema 078_TalledexUAURepositorio/src/Schema.sql --database out/uau.db
 iniciar supportsite 9001 mono stubs/SupportSite/bin/Release/SupportSite.exe --port 9001

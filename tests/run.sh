@@ -6,15 +6,8 @@ cd "$(dirname "$0")/.."
 bash build.sh
 # One X display for the whole run when there is none: the chat ticket's evaluation mail builds its body in a
 # WinForms control, and Programs.Tests reuses it.
-if [ -z "${DISPLAY:-}" ] && command -v Xvfb >/dev/null; then
-  n=90
-  while [ -e "/tmp/.X$n-lock" ]; do n=$((n + 1)); done
-  Xvfb ":$n" -nolisten tcp >/dev/null 2>&1 &
-  xvfb_pid=$!
-  trap 'kill "$xvfb_pid" 2>/dev/null && wait "$xvfb_pid" 2>/dev/null || true' EXIT
-  export DISPLAY=":$n"
-  for _ in $(seq 100); do [ -e "/tmp/.X11-unix/X$n" ] && break; sleep 0.1; done
-fi
+. ./display.sh
+[ -z "$xvfb_pid" ] || trap 'kill "$xvfb_pid" 2>/dev/null && wait "$xvfb_pid" 2>/dev/null || true' EXIT
 runner=$(ls "${NUGET_PACKAGES:-$HOME/.nuget/packages}"/xunit.runner.console/2.9.3/tools/net472/xunit.console.exe)
 mkdir -p out/tests
 status=0
