@@ -45,6 +45,25 @@ Public Class RelatorioIRPFTests
         Next
     End Sub
 
+    ''' <summary>The V2 paid-amounts statement (005's report) of a sale: what was paid before the base year, in it and owed at its end.</summary>
+    <Fact>
+    Public Sub DemonstrativoIRPFV2EmPdfTrazOsValoresPagos()
+        api.Executar("INSERT INTO Empresas (Codigo_emp, Desc_emp) VALUES (32047, 'Construtora 32047')")
+        api.Executar("INSERT INTO Vendas (Empresa_ven, Obra_Ven, Num_Ven, Data_Ven, ValorTot_Ven, TipoVenda_Ven) VALUES (32047, 'IR47', 32047, '2021-03-10', 250000, 0)")
+        api.Executar("INSERT INTO Recebidas (Empresa_rec, Obra_Rec, NumVend_Rec, NumParc_Rec, Tipo_Rec, NumParcGer_Rec, Data_Rec, DataVenci_Rec, Valor_Rec) VALUES " &
+            "(32047, 'IR47', 32047, 1, 'M47', 1, '2022-05-10', '2022-05-10', 987.65), (32047, 'IR47', 32047, 2, 'M47', 1, '2023-02-10', '2023-02-10', 1200.5), " &
+            "(32047, 'IR47', 32047, 3, 'M47', 1, '2023-03-10', '2023-03-10', 1300.25), (32047, 'IR47', 32047, 4, 'M47', 1, '2024-01-10', '2023-04-10', 1450.45)")
+        api.Executar("INSERT INTO ContasReceber (Empresa_prc, Obra_Prc, NumVend_prc, NumParc_Prc, Tipo_Prc, NumParcGer_Prc, Data_Prc, Valor_Prc) VALUES (32047, 'IR47', 32047, 5, 'M47', 1, '2023-05-10', 1400)")
+
+        Dim texto = api.ComServidorDeAplicacao(Function() api.Postar("RelatorioIRPF/GerarPDFRelIRPFV2", "{""ano_base"":2023,""vendasobras_empresa"":[[32047,""IR47"",32047]],""naomostradados_venda"":false}"))
+
+        Dim pdf = Text.Encoding.GetEncoding("iso-8859-1").GetString(Convert.FromBase64String(JToken.Parse(texto).Value(Of String)()))
+        ' Owed at the end of 2023: 1400 open and 1450.45 paid in 2024.
+        For Each valor In {"Nome da Empresa: Construtora 32047", "Valor pago até 2022: 987,65", "Pago em 2023: 2.500,75", "Saldo Devedor: 2.850,45"}
+            Assert.Contains(valor, pdf)
+        Next
+    End Sub
+
     ''' <summary>The data of the paid-amounts statement at a view date, from the application server: each sale's amounts and its instalments paid in the year.</summary>
     <Fact>
     Public Sub DadosDoDemonstrativoIRPFTrazemOsValoresPagos()
