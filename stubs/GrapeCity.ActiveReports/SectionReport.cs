@@ -50,11 +50,12 @@ namespace GrapeCity.ActiveReports
         public void Run(bool syncDocument)
         {
             Document.Lines.Clear();
-            ReportStart?.Invoke(this, EventArgs.Empty);
+            // The data source's fields are bound, holding its first row, before ReportStart, whose code may read them.
             var rows = Rows();
             if (rows.Count > 0)
-                foreach (var name in rows[0].Keys)
-                    if (!Fields.Contains(name)) Fields.Add(name);
+                foreach (var value in rows[0])
+                    if (!Fields.Contains(value.Key)) Fields.Add(value.Key).Value = value.Value;
+            ReportStart?.Invoke(this, EventArgs.Empty);
             DataInitialize?.Invoke(this, EventArgs.Empty);
             var totals = new List<TextBox>();
             foreach (var section in Sections)
@@ -157,18 +158,22 @@ namespace GrapeCity.ActiveReports
         public object Value { get; set; }
     }
 
+    // A report may set its calculated fields in ReportStart, before its DataInitialize adds them: a name not held gives
+    // a new field of that name, and adding a name held gives the field held.
     public class FieldCollection : List<Field>
     {
         public Field Add(string name)
         {
-            var f = new Field(name);
-            Add(f);
+            var f = Held(name);
+            if (f == null) Add(f = new Field(name));
             return f;
         }
 
-        public Field this[string name] => Find(f => string.Equals(f.Name, name, StringComparison.OrdinalIgnoreCase));
+        public Field this[string name] => Add(name);
 
-        public bool Contains(string name) => this[name] != null;
+        public bool Contains(string name) => Held(name) != null;
+
+        private Field Held(string name) => Find(f => string.Equals(f.Name, name, StringComparison.OrdinalIgnoreCase));
     }
 
     public class StyleSheet : List<DDCssLib.StyleSheetRule> { }
