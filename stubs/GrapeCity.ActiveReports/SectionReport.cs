@@ -44,17 +44,19 @@ namespace GrapeCity.ActiveReports
 
         public void Run() { Run(false); }
 
-        // Prints the page header, then per row of the data source its fields, the group footers and headers whose
-        // group's field changed, and the detail; then the open groups' footers and the page footer (one page).
+        // Prints the page header, then per row of the data source its fields (the first row's bound before ReportStart), the
+        // group footers and headers whose group's field changed, and the detail; then the open groups' footers and the page
+        // footer (one page).
         // A sub-total box sums its field over the rows since its group's header (over all rows if it runs on all).
         public void Run(bool syncDocument)
         {
             Document.Lines.Clear();
-            // The data source's fields are bound, holding its first row, before ReportStart, whose code may read them.
+            // The data source's fields are bound, holding its first row, before ReportStart, whose code may read them and
+            // change them for that row.
             var rows = Rows();
             if (rows.Count > 0)
                 foreach (var value in rows[0])
-                    if (!Fields.Contains(value.Key)) Fields.Add(value.Key).Value = value.Value;
+                    Fields.Add(value.Key).Value = value.Value;
             ReportStart?.Invoke(this, EventArgs.Empty);
             DataInitialize?.Invoke(this, EventArgs.Empty);
             var totals = new List<TextBox>();
@@ -69,8 +71,9 @@ namespace GrapeCity.ActiveReports
             object[] keys = null;
             foreach (var row in rows)
             {
-                foreach (var value in row)
-                    if (Fields.Contains(value.Key)) Fields[value.Key].Value = value.Value;
+                if (row != rows[0])
+                    foreach (var value in row)
+                        if (Fields.Contains(value.Key)) Fields[value.Key].Value = value.Value;
                 var fetch = new FetchEventArgs();
                 FetchData?.Invoke(this, fetch);
                 if (fetch.EOF) break;
