@@ -136,6 +136,16 @@ namespace Talledex.UAU.Reports.Core.BaseReports
     /// <summary>A report whose data source is an object (a model or a list of models).</summary>
     public abstract class UAUReportsObject : UAUReportsBase
     {
+        private float topoLinhas;
+
+        /// <summary>Adds to the detail band a label holding the text, under the ones added before it.</summary>
+        protected void AdicionarLinha(string texto)
+        {
+            Detalhes.Controls.Add(new XRLabel { Text = texto, TopF = topoLinhas, WidthF = 750, HeightF = 15 });
+            topoLinhas += 15;
+            Detalhes.HeightF = topoLinhas;
+        }
+
         /// <summary>Binds the data and builds the document.</summary>
         protected void StartReport(object dataSource)
         {

@@ -1,8 +1,5 @@
 using System.Collections.Generic;
 using System.Data;
-using System.Drawing;
-using DevExpress.Utils;
-using DevExpress.XtraReports.UI;
 using Talledex.UAU.Reports.Core.BaseReports;
 using Talledex.UAU.Reports.Vendas.Demonstrativo_de_Pagamentos.Modelos;
 
@@ -17,8 +14,6 @@ namespace Talledex.UAU.Reports.Vendas.Demonstrativo_de_Pagamentos
     /// </summary>
     public class DemonstrativoDePagamentosReport : UAUReportsObject
     {
-        private float topo;
-
         public override string TituloReport => "Demonstrativo de valores pagos (IRPF/IRPJ)";
 
         /// <summary>
@@ -57,16 +52,8 @@ namespace Talledex.UAU.Reports.Vendas.Demonstrativo_de_Pagamentos
                 AdicionarLinha($"Obra: {parcela.descr_obr}");
                 AdicionarLinha($"Identificador: {parcela.Identificador}   Endereço: {parcela.enderecoUnid}");
             }
-            Detalhes.HeightF = topo;
 
             StartReport(demonstrativo);
-        }
-
-        /// <summary>Adds a label holding the text below the detail band's previous one.</summary>
-        private void AdicionarLinha(string texto)
-        {
-            Detalhes.Controls.Add(new XRLabel { Text = texto, LocationFloat = new PointFloat(0F, topo), SizeF = new SizeF(750F, 18F) });
-            topo += 18F;
         }
     }
 }

@@ -3,7 +3,6 @@ using System.Collections.Generic;
 using System.Data;
 using System.Globalization;
 using System.Linq;
-using DevExpress.XtraReports.UI;
 using Talledex.UAU.Reports.Core.BaseReports;
 using Talledex.UAU.Reports.Vendas.GerarPDFExtratoCliente.Modelos;
 
@@ -19,7 +18,6 @@ namespace Talledex.UAU.Reports.Vendas.GerarPDFExtratoCliente
         private static readonly CultureInfo Cultura = new CultureInfo("pt-BR");
 
         private Dictionary<string, object> configuracao;
-        private float topo;
 
         public override string TituloReport => "Extrato do Cliente";
 
@@ -38,22 +36,22 @@ namespace Talledex.UAU.Reports.Vendas.GerarPDFExtratoCliente
 
             foreach (var cabecalho in modelo.Cabecalho)
             {
-                Linha($"Cliente: {cabecalho.Cliente}");
-                Linha($"Venda: {cabecalho.Venda}   Data da venda: {Data(cabecalho.DataVenda)}   Obra: {cabecalho.Obra}   Empresa: {cabecalho.Empresa}" +
+                AdicionarLinha($"Cliente: {cabecalho.Cliente}");
+                AdicionarLinha($"Venda: {cabecalho.Venda}   Data da venda: {Data(cabecalho.DataVenda)}   Obra: {cabecalho.Obra}   Empresa: {cabecalho.Empresa}" +
                     (Exibir("ValorDaVenda") && !Exibir("OcultarTotal") ? $"   Valor da venda: {Valor(cabecalho.ValorVenda)}" : ""));
                 if (cabecalho.Endereco != "")
-                    Linha($"Endereço: {cabecalho.Endereco}, {cabecalho.NumeroEnd} - {cabecalho.Setor} - {cabecalho.Cidade}/{cabecalho.UF} - CEP: {cabecalho.CEP}");
+                    AdicionarLinha($"Endereço: {cabecalho.Endereco}, {cabecalho.NumeroEnd} - {cabecalho.Setor} - {cabecalho.Cidade}/{cabecalho.UF} - CEP: {cabecalho.CEP}");
                 string telefones = string.Join(" / ", new[] { cabecalho.FoneRes, cabecalho.FoneCel, cabecalho.FoneCom }.Where(f => f != ""));
                 if (telefones != "")
-                    Linha($"Telefones: {telefones}");
+                    AdicionarLinha($"Telefones: {telefones}");
             }
-            Linha($"Data de cálculo: {Data(Convert.ToDateTime(parametros["dataCalculo"]))}");
+            AdicionarLinha($"Data de cálculo: {Data(Convert.ToDateTime(parametros["dataCalculo"]))}");
 
             foreach (var titular in modelo.Titular)
-                Linha($"Titular: {titular.Cliente_CVen} - {titular.Cliente}   CPF/CNPJ: {titular.CpfCnpjCliente_CVen}   Participação: {titular.PorcTitular_CVen.ToString("N2", Cultura)}%");
+                AdicionarLinha($"Titular: {titular.Cliente_CVen} - {titular.Cliente}   CPF/CNPJ: {titular.CpfCnpjCliente_CVen}   Participação: {titular.PorcTitular_CVen.ToString("N2", Cultura)}%");
 
             foreach (var item in modelo.ItensRecebidas)
-                Linha($"Produto: {item.Produto_itr} - {item.Descricao_psc}" + (Exibir("ocultarPersonalizacao") ? "" : $"   Unidade: {item.Identificador_unid}") +
+                AdicionarLinha($"Produto: {item.Produto_itr} - {item.Descricao_psc}" + (Exibir("ocultarPersonalizacao") ? "" : $"   Unidade: {item.Identificador_unid}") +
                     $"   Quantidade: {item.Qtde_itr.ToString("N2", Cultura)}" + (Exibir("OcultarPreco") ? "" : $"   Preço: {item.PrecoProc_itr.ToString("N2", Cultura)}") +
                     (Exibir("OcultarTotal") ? "" : $"   Total: {item.TotalProduto.ToString("N2", Cultura)}") + (Exibir("OcultarContrato") ? "" : $"   Contrato: {item.Contrato_itr}"));
 
@@ -62,7 +60,7 @@ namespace Talledex.UAU.Reports.Vendas.GerarPDFExtratoCliente
             Parcelas("Parcelas a receber", "Total a receber", modelo.Parcelas.Where(p => p.Origem == 0).ToList(), p => p.ValorParcela);
 
             if (Exibir("MostrarSaldoCessaoDireito"))
-                Linha($"Saldo de cessões de direito anteriores: {Valor(modelo.cessoDireito)}");
+                AdicionarLinha($"Saldo de cessões de direito anteriores: {Valor(modelo.cessoDireito)}");
 
             StartReport(modelo);
         }
@@ -73,15 +71,15 @@ namespace Talledex.UAU.Reports.Vendas.GerarPDFExtratoCliente
             if (parcelas.Count == 0)
                 return;
 
-            Linha(titulo);
+            AdicionarLinha(titulo);
             foreach (var parcela in parcelas)
-                Linha(LinhaParcela(parcela));
+                AdicionarLinha(LinhaParcela(parcela));
 
             if (Exibir("TotalAno"))
                 foreach (var ano in parcelas.GroupBy(p => p.Ano).OrderBy(a => a.Key))
-                    Linha($"Total de {ano.Key}: {Valor(ano.Sum(valor))}");
+                    AdicionarLinha($"Total de {ano.Key}: {Valor(ano.Sum(valor))}");
 
-            Linha($"{rotuloTotal}: {Valor(parcelas.Sum(valor))}");
+            AdicionarLinha($"{rotuloTotal}: {Valor(parcelas.Sum(valor))}");
         }
 
         /// <summary>The instalment's columns that the client view shows; a received one also what it paid.</summary>
@@ -122,14 +120,6 @@ namespace Talledex.UAU.Reports.Vendas.GerarPDFExtratoCliente
         private bool Exibir(string chave)
         {
             return configuracao.TryGetValue(chave, out object valor) && valor is bool exibir && exibir;
-        }
-
-        /// <summary>Adds a label holding the text, under the ones added before it.</summary>
-        private void Linha(string texto)
-        {
-            Detalhes.Controls.Add(new XRLabel { Text = texto, TopF = topo, WidthF = 750, HeightF = 15 });
-            topo += 15;
-            Detalhes.HeightF = topo;
         }
 
         private static string Valor(double valor) => valor.ToString("N2", Cultura);
