@@ -77,7 +77,7 @@ namespace GrapeCity.ActiveReports
                 var fetch = new FetchEventArgs();
                 FetchData?.Invoke(this, fetch);
                 if (fetch.EOF) break;
-                var next = headers.ConvertAll(h => string.IsNullOrEmpty(h.DataField) ? null : Fields[h.DataField]?.Value).ToArray();
+                var next = headers.ConvertAll(h => string.IsNullOrEmpty(h.DataField) ? null : Fields[h.DataField].Value).ToArray();
                 int changed = 0;
                 if (keys != null)
                 {
@@ -89,7 +89,7 @@ namespace GrapeCity.ActiveReports
                     totals.ForEach(b => { if (b.SummaryRunning != SummaryRunning.All && b.SummaryGroup == headers[g].Name) b.Sum = 0; });
                     Print(headers[g]);
                 }
-                totals.ForEach(b => b.Sum += double.TryParse(Convert.ToString(Fields[b.DataField ?? ""]?.Value), out var d) ? d : 0);
+                totals.ForEach(b => b.Sum += double.TryParse(Convert.ToString(Fields[b.DataField ?? ""].Value), out var d) ? d : 0);
                 keys = next;
                 if (detail >= 0) Print(Sections[detail]);
             }
