@@ -197,7 +197,7 @@ namespace Talledex.UAU.Dal.ContratosVendas.Services.SqlServer
                           " FROM VendaCarteiraReceberRecebida \r\n" +
                           " WHERE " + whereClause;
 
-                return !UAUConnection.Query<VendaCarteiraReceberRecebida>(sql, null, UAUTransaction).Any();
+                return UAUConnection.Query<VendaCarteiraReceberRecebida>(sql, null, UAUTransaction).Any();
             }
             catch 
             { 
