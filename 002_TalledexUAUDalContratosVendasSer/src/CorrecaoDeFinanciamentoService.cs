@@ -42,16 +42,16 @@ namespace Talledex.UAU.Dal.ContratosVendas.Services.SqlServer
             var myQuery = "select Empresa_ven as 'empresa', Desc_emp as 'descEmpresa', " +
                                        "Obra_Ven as 'obra', descr_obr as 'descObra', Num_Ven as 'numvenda', " +
                                        "Cliente_Ven as 'cliente', nome_pes as 'descCliente', Data_Ven as 'dataVenda'," +
-                                       "DataAssinatura_vfi as 'dataAssinatura', ValorFinanciado_vfi as 'valorFinanciado', ValorPreFinanciamento_vfi as 'valorPreFinanciado', ";
+                                       "DataAssinatura_vfi as 'dataAssinatura', ValorFinanciado_vfi as 'valorFinanciado', ValorPreFinanciamento_vfi as 'valorPreFinanciado' ";
             // The 'atualizado' column is a literal label. It is added only when exactly one of the
             // two flags is set.
             if (VendasAtualizadasSim && !VendasAtualizadasNao)
             {
-                myQuery += "'Sim' as 'atualizado' ";
+                myQuery += ", 'Sim' as 'atualizado' ";
             }
             else if (!VendasAtualizadasSim && VendasAtualizadasNao)
             {
-                myQuery += "'Não' as 'atualizado' ";
+                myQuery += ", 'Não' as 'atualizado' ";
             }
             // The LEFT JOIN keeps sales with no VendasFinanciamentoImobiliario row; their
             // signature and financed amounts come back null. Fn_ListEmpObr restricts the result to
