@@ -169,10 +169,10 @@ namespace Talledex.UAU.Dal.ContratosVendas.Services.SqlServer
             query = @"DELETE FROM VincCustasParcProc WHERE EmpresaCus_vcp = @Empresa AND ObraCus_vcp = @Obra AND NumVendCus_vcp = @NumeroVenda AND
                        TipoParcCus_vcp = @TipoParcela AND NumParcCus_vcp = @NumeroParcela AND NumParcGerCus_vcp = @NumeroParcelaGeral";
 
-            var validaRetorno = UAUConnection.Query(query, new { Empresa = empresa, Obra = obra, NumeroVenda = venda, NumeroParcela = numParc, NumeroParcelaGeral = numParcGer,
-                TipoParcela= tipoParcela}, UAUTransaction).ToArray();
+            var validaRetorno = UAUConnection.Execute(query, new { Empresa = empresa, Obra = obra, NumeroVenda = venda, NumeroParcela = numParc, NumeroParcelaGeral = numParcGer,
+                TipoParcela= tipoParcela}, UAUTransaction);
 
-            return validaRetorno.Length > 0;
+            return validaRetorno > 0;
         }
 
         public bool ExcluirDescontoParcelaCusta(short empresa, string obra, int venda, int numParc, int numParcGer, string tipoParcela)
@@ -184,13 +184,13 @@ namespace Talledex.UAU.Dal.ContratosVendas.Services.SqlServer
             query = @"DELETE FROM DescontoCustas WHERE Empresa_Dct = @Empresa AND Obra_Dct = @Obra AND NumVend_Dct = @NumeroVenda AND
                        Tipo_Dct = @TipoParcela AND NumParc_Dct = @NumeroParcela AND NumParcGer_Dct = @NumeroParcelaGeral";
 
-            var validaRetorno = UAUConnection.Query(query, new
+            var validaRetorno = UAUConnection.Execute(query, new
             {
                 Empresa = empresa, Obra = obra, NumeroVenda = venda, NumeroParcela = numParc, NumeroParcelaGeral = numParcGer,
                 TipoParcela = tipoParcela
-            }, UAUTransaction).ToArray();
+            }, UAUTransaction);
 
-            return validaRetorno.Length > 0;
+            return validaRetorno > 0;
         }
 
         public bool ExlcuirProrrogacoes(short empresa, string obra, int venda, int numParc, int numParcGer, string tipoParcela)
@@ -210,9 +210,9 @@ namespace Talledex.UAU.Dal.ContratosVendas.Services.SqlServer
             query = "DELETE Prorrogacoes FROM Prorrogacoes WHERE Prorrogacoes.Chave_ProR LIKE @Chave " +
                     "  AND Prorrogacoes.Empresa_ProR = @Empresa";
 
-            var dadosRetorno = UAUConnection.Query(query, new { Chave = chave, Empresa = empresa }, UAUTransaction).ToArray();
+            var dadosRetorno = UAUConnection.Execute(query, new { Chave = chave, Empresa = empresa }, UAUTransaction);
 
-            return dadosRetorno.Length > 0;
+            return dadosRetorno > 0;
         }
 
         /// <summary>
