@@ -72,14 +72,15 @@ namespace Talledex.UAU.Fiscal.Impostos.SituacaoTributaria.CSTIBSCBS
             using (var unitOfWork = UauUnitOfWorkEx.SqlNewUnitOfWork())
             {
                 var situacaoTributariaService = unitOfWork.NewService<ISituacaoTributariaService>();
+                var classTributariaService = unitOfWork.NewService<IClassificacaoTributariaService>();
 
                 unitOfWork.Begin();
 
-                // Each classification is deleted in its own unit of work, so these deletions
-                // commit even if deleting the situation later fails.
+                // Each classification is deleted in the same unit of work as the situation, so
+                // these deletions only commit together with it.
                 foreach (var classificacao in classificacoes)
                 {
-                    ExcluirClassificacaoTributaria(classificacao);
+                    classTributariaService.ExcluirClassificacaoTributaria(classificacao);
                 }
 
                 situacaoTributariaService.ExcluirSituacaoTributaria(situacaoTrib);
