@@ -53,8 +53,8 @@ namespace Talledex.UAU.Reports.Fiscal.DANFSe
                 if (!colapsar[nome]) continue;
                 var c = AcharControle(nome);
                 if (c == null || !_yOriginal.ContainsKey(c)) continue;
-                float yFim = _yOriginal[c] + c.HeightF;
-                float delta = c.HeightF - alturaColapsada;
+                float yFim = _yOriginal[c] + _hOriginal[c];
+                float delta = _hOriginal[c] - alturaColapsada;
                 // A box already shorter than the collapsed height frees no space and is not grown.
                 if (delta < 0) delta = 0;
                 // Each entry holds the box's original bottom edge and the space it frees. For
@@ -84,9 +84,10 @@ namespace Talledex.UAU.Reports.Fiscal.DANFSe
 
             foreach (string nome in nomesCaixas)
             {
-                if (!colapsar[nome]) continue;
                 var c = AcharControle(nome);
-                if (c != null) c.HeightF = alturaColapsada;
+                if (c == null) continue;
+                if (colapsar[nome]) c.HeightF = alturaColapsada;
+                else if (_hOriginal.ContainsKey(c)) c.HeightF = _hOriginal[c];
             }
             if (colapsar["xrlBlocoTomador"] && lblTomadorMsg != null)
                 lblTomadorMsg.HeightF = alturaColapsada;
