@@ -400,7 +400,7 @@ namespace Talledex.UAU.Reports.Fiscal.DANFSe
             this.Detalhes.KeepTogether = true;
             this.Detalhes.Name = "Detalhes";
 
-            this.Cabecario.HeightF = 8F;
+            this.Cabecario.HeightF = 0F;
             this.Cabecario.Controls.Clear(); // sem cabeçalho!
 
             this.FimPagina.HeightF = 0F;
