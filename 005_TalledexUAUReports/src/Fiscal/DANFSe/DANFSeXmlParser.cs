@@ -26,7 +26,10 @@ namespace Talledex.UAU.Reports.Fiscal.DANFSe
             var m = new DANFSeModelReport();
 
             if (string.IsNullOrWhiteSpace(xml))
+            {
+                PreencherVaziosComTraco(m);
                 return m;
+            }
 
             XDocument doc;
             try
@@ -35,6 +38,7 @@ namespace Talledex.UAU.Reports.Fiscal.DANFSe
             }
             catch
             {
+                PreencherVaziosComTraco(m);
                 return m;
             }
 
@@ -43,7 +47,10 @@ namespace Talledex.UAU.Reports.Fiscal.DANFSe
             // exceptions.
             var infNFSe = El(doc.Root, "infNFSe");
             if (infNFSe == null)
+            {
+                PreencherVaziosComTraco(m);
                 return m;
+            }
 
             var emit = El(infNFSe, "emit");
             var infDPS = El(El(infNFSe, "DPS"), "infDPS");
