@@ -193,9 +193,9 @@ namespace Talledex.UAU.Reports.Folha.Rubricas.Query
             string sql = ScriptSqlCalculo();
 
             SqlCredito = sql + " WHERE CalculoRubrica.CredDeb_PDC = @credito" + "\r\n" 
-                        + (plrIndividual ? "AND (BaseCalculo_PDEmp <> 6 OR BaseCalculo_PDFunc <> 6)" : "");
+                        + (plrIndividual ? "AND CASE WHEN BaseCalculo_PDEmp = 6 OR BaseCalculo_PDFunc = 6 THEN 1 ELSE 0 END = 0" : "");
             SqlDebito = sql + "  WHERE CalculoRubrica.CredDeb_PDC = @debito" + "\r\n" 
-                        + (plrIndividual ? "AND (VerbaIrrfPlr_PDEmp <> 0 OR VerbaIrrfPlr_PDFunc <> 0)" : "");
+                        + (plrIndividual ? "AND CASE WHEN VerbaIrrfPlr_PDEmp = 0 OR VerbaIrrfPlr_PDFunc = 0 THEN 1 ELSE 0 END = 0" : "");
         }
 
         /// <summary>
@@ -213,10 +213,10 @@ namespace Talledex.UAU.Reports.Folha.Rubricas.Query
                             .AppendLine("      ,CalculoRubrica.NumCapRH_PDC AS NumCap")
                             .AppendLine("      ,CalculoRubrica.Empresa_Cal AS Empresa")
                             .AppendLine("      ,CalculoRubrica.DataFolha_PDC AS DataFolha")
-                            .AppendLine("      ,ProvDescEmp.VerbaIrrfPlr_PDEmp AS BaseCalculoEmpresa")
-                            .AppendLine("      ,ProvDescFunc.VerbaIrrfPlr_PDFunc AS BaseCalculoFuncionario")
-                            .AppendLine("      ,ProvDescEmp.BaseCalculo_PDEmp AS VerbaIrrfPlrEmpresa")
-                            .AppendLine("      ,ProvDescFunc.BaseCalculo_PDFunc AS VerbaIrrfPlrFuncionario")
+                            .AppendLine("      ,ProvDescEmp.BaseCalculo_PDEmp AS BaseCalculoEmpresa")
+                            .AppendLine("      ,ProvDescFunc.BaseCalculo_PDFunc AS BaseCalculoFuncionario")
+                            .AppendLine("      ,ProvDescEmp.VerbaIrrfPlr_PDEmp AS VerbaIrrfPlrEmpresa")
+                            .AppendLine("      ,ProvDescFunc.VerbaIrrfPlr_PDFunc AS VerbaIrrfPlrFuncionario")
                             .AppendLine(" FROM (" + CalculoComCalculoMes() + ") AS CalculoRubrica")
                             .AppendLine("INNER JOIN (SELECT * FROM Fn_ListEmpObr(@empObra, ',')) AS EmpObr")
                             .AppendLine("         ON EmpObr.Empresa = CalculoRubrica.Empresa_Cal")
