@@ -234,7 +234,10 @@ namespace Talledex.UAU.Reports.Vendas.Cobranca.Boleto
                     // Otherwise the configured image "WImagemBoleto1-<obra>" is used. If that file
                     // fails to load, the field stays unset and the box prints blank.
                     if (qrCode != "")
-                        boletoDetail.qrCode_Obra = new Bitmap(teste.CreateQRCodeImageFromText(qrCode, 152, 152, 96));
+                    {
+                        using (var imagemQrCode = teste.CreateQRCodeImageFromText(qrCode, 152, 152, 96))
+                            boletoDetail.qrCode_Obra = new Bitmap(imagemQrCode);
+                    }
                     else
                     {
                         var pathQrCode = ObterCaminhoImagemObra(item["Codigo_emp"].ToString(),
