@@ -206,7 +206,10 @@ namespace Talledex.UAU.Reports.Vendas.Cobranca.Carne
                     // non-empty. Slips without Pix leave the image null.
                     if (pixCopiaCola != "")
                     {
-                        boletoModel.qrCode_Obra = new Bitmap(imagemService.CreateQRCodeImageFromText(pixCopiaCola, 152, 152, 96));
+                        using (var imagemQrCode = imagemService.CreateQRCodeImageFromText(pixCopiaCola, 152, 152, 96))
+                        {
+                            boletoModel.qrCode_Obra = new Bitmap(imagemQrCode);
+                        }
                     }
                     else
                     {
