@@ -264,7 +264,10 @@ namespace Talledex.UAU.Reports.Vendas.Cobranca.Carne
                     // image is 152x152 at 96 dpi.
                     if (PixCopiaCola != "")
                     {
-                        boleto_.qrCode_Obra = new Bitmap(uAUImage.CreateQRCodeImageFromText(PixCopiaCola, 152, 152, 96));
+                        using (var qrCodeOrigem = uAUImage.CreateQRCodeImageFromText(PixCopiaCola, 152, 152, 96))
+                        {
+                            boleto_.qrCode_Obra = new Bitmap(qrCodeOrigem);
+                        }
                         // These width and visibility changes apply to the shared report controls,
                         // not to the one slip. Once any slip in the table has PIX text, every slip
                         // prints with the narrower instructions and a visible QR box.
