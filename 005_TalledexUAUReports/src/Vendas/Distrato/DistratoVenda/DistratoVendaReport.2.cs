@@ -86,7 +86,7 @@ namespace Talledex.UAU.Reports.Vendas.Distrato.DistratoVenda
                 xrTotalParcelas.TopF = xrTotalParcelas.TopF - 14;
                 xrLine3.TopF = xrLine3.TopF - 14;
                 xrLine4.TopF = xrLine4.TopF - 14;
-                // If all nine blocks that shrink the band apply, Detalhes ends up 9 × 14 = 126
+                // If all eleven blocks that shrink the band apply, Detalhes ends up 11 × 14 = 154
                 // units shorter.
                 Detalhes.HeightF = Detalhes.HeightF - 14;
             }
@@ -244,8 +244,8 @@ namespace Talledex.UAU.Reports.Vendas.Distrato.DistratoVenda
                 Detalhes.HeightF = Detalhes.HeightF - 14;
             }
 
-            // This block moves only the cession row and the total rows; it leaves xrLine3, xrLine4
-            // and the band height untouched.
+            // This block moves the cession row, the total rows, xrLine3 and xrLine4, and shrinks
+            // the band.
             if (valoresParcela.DescontoImpostoStatus == 0)
             {
                 // If this row is hidden and the cession row is shown, the cession row takes this
@@ -256,6 +256,9 @@ namespace Talledex.UAU.Reports.Vendas.Distrato.DistratoVenda
                 xrCessaoDireito.TopF = xrCessaoDireito.TopF - 14;
                 labelTotalParcelas.TopF = labelTotalParcelas.TopF - 14;
                 xrTotalParcelas.TopF = xrTotalParcelas.TopF - 14;
+                xrLine3.TopF = xrLine3.TopF - 14;
+                xrLine4.TopF = xrLine4.TopF - 14;
+                Detalhes.HeightF = Detalhes.HeightF - 14;
             }
 
             // This check reads the cession value itself rather than a status field, so the row is
@@ -264,11 +267,14 @@ namespace Talledex.UAU.Reports.Vendas.Distrato.DistratoVenda
             {
                 labelCessaoDireito.Visible = false;
                 xrCessaoDireito.Visible = false;
-                // Only the total rows sit below the cession row. If every component is hidden,
+                // Only the total rows and their lines sit below the cession row. If every component is hidden,
                 // labelTotalParcelas ends up 11 × 14 = 154 units higher than its designed
                 // position.
                 labelTotalParcelas.TopF = labelTotalParcelas.TopF - 14;
                 xrTotalParcelas.TopF = xrTotalParcelas.TopF - 14;
+                xrLine3.TopF = xrLine3.TopF - 14;
+                xrLine4.TopF = xrLine4.TopF - 14;
+                Detalhes.HeightF = Detalhes.HeightF - 14;
             }
         }
     }
