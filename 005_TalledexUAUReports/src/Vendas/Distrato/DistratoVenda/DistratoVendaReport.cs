@@ -168,7 +168,7 @@ namespace Talledex.UAU.Reports.Vendas.Distrato.DistratoVenda
         private XRLabel labelDescricao;
 
         /// <summary>
-        /// Carregar replaces every one of these. The single-row models can end up null there, while
+        /// Carregar replaces every one of these. The single-row models get an empty model there, and
         /// the lists are only ever replaced by lists.
         /// </summary>
         private ValoresParcelaDetailModelReport valoresParcelaRelatorio = new ValoresParcelaDetailModelReport();
@@ -200,9 +200,9 @@ namespace Talledex.UAU.Reports.Vendas.Distrato.DistratoVenda
             // Each query uses the same key (empresa, obra, venda, vdd, vhist) and differs only in
             // EnTipoConsulta. The name passed with the SQL matches that kind.
             var factoryQuery = new FactoryQueryDistratoVenda(ReportsConnectionSQL, EnTipoConsulta.ValoresParcela, codigoEmpresa, codigoObra, numVenda, numVdd, numVhist);
-            // FirstOrDefault gives null when the query returns no row. The addition of valorCessao
-            // further down would then throw NullReferenceException before any label is adjusted.
-            valoresParcelaRelatorio = ReportsConnectionSQL.SQLExecuteToObject<ValoresParcelaDetailModelReport>(factoryQuery.SqlDistratoVenda, "ValoresParcela", factoryQuery.Parameters.ToArray()).FirstOrDefault() ;
+            // FirstOrDefault gives null when the query returns no row. An empty model is used
+            // instead, so the addition of valorCessao further down has a target.
+            valoresParcelaRelatorio = ReportsConnectionSQL.SQLExecuteToObject<ValoresParcelaDetailModelReport>(factoryQuery.SqlDistratoVenda, "ValoresParcela", factoryQuery.Parameters.ToArray()).FirstOrDefault() ?? new ValoresParcelaDetailModelReport();
 
             factoryQuery = new FactoryQueryDistratoVenda(ReportsConnectionSQL, EnTipoConsulta.Descontos, codigoEmpresa, codigoObra, numVenda, numVdd, numVhist);
             descontosRelatorio = ReportsConnectionSQL.SQLExecuteToObject<DescontosDetailModelReport>(factoryQuery.SqlDistratoVenda, "Descontos", factoryQuery.Parameters.ToArray()).ToList();
@@ -214,15 +214,15 @@ namespace Talledex.UAU.Reports.Vendas.Distrato.DistratoVenda
             parcPagtoRelatorio = ReportsConnectionSQL.SQLExecuteToObject<ParcPagtoDetailModelReport>(factoryQuery.SqlDistratoVenda, "ParcPagto", factoryQuery.Parameters.ToArray()).ToList();
 
             factoryQuery = new FactoryQueryDistratoVenda(ReportsConnectionSQL, EnTipoConsulta.DadosVenda, codigoEmpresa, codigoObra, numVenda, numVdd, numVhist);
-            // The same applies here: with no sale row, dadosVendaRelatorio is null and reading
-            // valorCessao throws.
-            dadosVendaRelatorio = ReportsConnectionSQL.SQLExecuteToObject<DadosVendaDetailModelReport>(factoryQuery.SqlDistratoVenda, "DadosVenda", factoryQuery.Parameters.ToArray()).FirstOrDefault();
+            // The same applies here: with no sale row, dadosVendaRelatorio is an empty model
+            // when valorCessao is read.
+            dadosVendaRelatorio = ReportsConnectionSQL.SQLExecuteToObject<DadosVendaDetailModelReport>(factoryQuery.SqlDistratoVenda, "DadosVenda", factoryQuery.Parameters.ToArray()).FirstOrDefault() ?? new DadosVendaDetailModelReport();
 
             factoryQuery = new FactoryQueryDistratoVenda(ReportsConnectionSQL, EnTipoConsulta.PlanoIdx, codigoEmpresa, codigoObra, numVenda, numVdd, numVhist);
             planoIdxRelatorio = ReportsConnectionSQL.SQLExecuteToObject<PlanoIdxDetailModelReport>(factoryQuery.SqlDistratoVenda, "PlanoIdx", factoryQuery.Parameters.ToArray()).ToList();
 
             factoryQuery = new FactoryQueryDistratoVenda(ReportsConnectionSQL, EnTipoConsulta.Configuracao, codigoEmpresa, codigoObra, numVenda, numVdd, numVhist);
-            configuracaoRelatorio = ReportsConnectionSQL.SQLExecuteToObject<ConfiguracaoDetailModelReport>(factoryQuery.SqlDistratoVenda, "Configuracao", factoryQuery.Parameters.ToArray()).FirstOrDefault();
+            configuracaoRelatorio = ReportsConnectionSQL.SQLExecuteToObject<ConfiguracaoDetailModelReport>(factoryQuery.SqlDistratoVenda, "Configuracao", factoryQuery.Parameters.ToArray()).FirstOrDefault() ?? new ConfiguracaoDetailModelReport();
 
             //Adicionando o valor do campo cessão direito (do modelo dadosVendaRelatorio) na Caixa 'Totais' na frente de totalValores (entrada + parcelas) para totalizar conforme o valor abaixo
             valoresParcelaRelatorio.totalValores += dadosVendaRelatorio.valorCessao;
