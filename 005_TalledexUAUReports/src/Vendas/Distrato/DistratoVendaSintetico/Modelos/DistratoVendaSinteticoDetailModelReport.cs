@@ -26,11 +26,7 @@ namespace Talledex.UAU.Reports.Vendas.Distrato.DistratoVendaSintetico.Modelos
         public int NumParc_Prc { get { return RetornaInt(RowInterna["NumParc_Prc"]); } }
         public int NumParcGer_Prc { get { return RetornaInt(RowInterna["NumParcGer_Prc"]); } }
         public decimal Valor_Prc { get { return RetornaDecimal(RowInterna["Valor_Prc"]); } }
-        /// <summary>
-        /// This column is read as int, so a fractional value such as "12.50" fails int.TryParse and
-        /// yields 0, unlike the decimal amount columns.
-        /// </summary>
-        public int ValDescontoCusta_Prc { get { return RetornaInt(RowInterna["ValDescontoCusta_Prc"]); } }
+        public decimal ValDescontoCusta_Prc { get { return RetornaDecimal(RowInterna["ValDescontoCusta_Prc"]); } }
         public decimal TotParc_Prc { get { return RetornaDecimal(RowInterna["TotParc_Prc"]); } }
         public bool AntecipaJurosLinear_Ven { get { return RetornaBool(RowInterna["AntecipaJurosLinear_Ven"]); } }
         public decimal ValorTaxaBol_Prc { get { return RetornaDecimal(RowInterna["ValorTaxaBol_Prc"]); } }
