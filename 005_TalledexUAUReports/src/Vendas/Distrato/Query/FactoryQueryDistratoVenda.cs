@@ -231,7 +231,7 @@ namespace Talledex.UAU.Reports.Vendas.Distrato.Query
                 .AppendLine("   AND VendaDistratoCustaSeg.NumVhist_vdcs   = ContasReceberHist.NumVhist_prc")
                 .AppendLine("INNER JOIN Parcelas")
                 .AppendLine("   ON Parcelas.Tipo_par = VendaDistratoCustaSeg.Tipo_vdcs")
-                .AppendLine("INNER JOIN CustasTipo")
+                .AppendLine("LEFT JOIN CustasTipo")
                 .AppendLine("   ON CustasTipo.Num_Ctp = ContasReceberHist.NumCtp_prc")
                 .AppendLine("WHERE  VendaDistratoCustaSeg.Empresa_vdcs   = @empresa")
                 .AppendLine("   AND VendaDistratoCustaSeg.Obra_vdcs      = @obra")
