@@ -27,10 +27,10 @@ namespace Talledex.UAU.Reports.Vendas.GerarPDFExtratoCliente.Modelos
         public string Ano => DataVencimento.ToString("yyyy");
         public double ValorParcela => RetornaDouble( RowInterna["ValorParcela"]);
         /// <summary>
-        /// Declared nullable, but RetornaDateTime never returns null: a missing date comes back as
-        /// DateTime.MinValue, so HasValue is always true.
+        /// Declared nullable: a missing date comes back as null, so HasValue is false for an
+        /// unpaid installment.
         /// </summary>
-        public DateTime? DataRecebimento => RetornaDateTime(RowInterna["DataRecebimento"]);
+        public DateTime? DataRecebimento => RowInterna["DataRecebimento"] is DBNull ? (DateTime?)null : RetornaDateTime(RowInterna["DataRecebimento"]);
         public double Principal => RetornaDouble( RowInterna["Principal"]);
         public double Juros => RetornaDouble( RowInterna["Juros"]);
         public double Correcao => RetornaDouble( RowInterna["Correcao"]);
@@ -54,7 +54,7 @@ namespace Talledex.UAU.Reports.Vendas.GerarPDFExtratoCliente.Modelos
         public int NumVenda => RetornaInt(RowInterna["NumVenda"]);
         public int Origem => RetornaInt(RowInterna["Origem"]);
         /// <summary>
-        /// Same as DataRecebimento: a null column gives MinValue, never null.
+        /// A null column gives MinValue, never null.
         /// </summary>
         public DateTime? DataProrrogacao => RetornaDateTime(RowInterna["DataProrrogacao"]);
         public string Competencia => RetornaString(RowInterna["Competencia"]);
