@@ -375,11 +375,11 @@ namespace Talledex.UAU.Geral.AppService.Arquivos {
                     (item as List<Comp.Anexos.Anexo>).ForEach(x => listaAnexo.Add(ConverterModelParaInfo<T>(x)));
                 }
 
-                // For a list whose items are IAnexo, the item is cast to List<T>. The list must
-                // really be a List<T> of the requested type.
+                // For a list whose items are IAnexo, each item is cast to T. Every item must
+                // really be of the requested type.
                 if (TiposHelpers.IsTypeIlist(item.GetType()) &&
                 (typeof(IAnexo)).IsAssignableFrom(TiposHelpers.GetItemListType(item as IList)))
-                    listaAnexo.AddRange(((List<T>)item).ToArray());
+                    listaAnexo.AddRange((item as IList).Cast<T>().ToArray());
 
                 if ((typeof(IAnexo)).IsAssignableFrom(item.GetType())) {
                     listaAnexo.Add((T)item);
@@ -419,10 +419,10 @@ namespace Talledex.UAU.Geral.AppService.Arquivos {
             bool mudou = false;
             foreach (var propriedade in propriedades) {
                 // GravarConfigGerais sets mudou when the stored value changed, and only then is an
-                // event recorded. A null property value throws at ToString.
-                gerConfiguracoesUAU.GravarConfigGerais("ConfGeral", propriedade.Name, propriedade.GetValue(confArquivo).ToString(), ref mudou);
+                // event recorded. A null property value is written as an empty string.
+                gerConfiguracoesUAU.GravarConfigGerais("ConfGeral", propriedade.Name, Convert.ToString(propriedade.GetValue(confArquivo)), ref mudou);
                 if (mudou) {
-                    GravarEventosAlteracoesConfiguracaoArquivo(propriedade.Name, propriedade.GetValue(confArquivo).ToString(), confAnterior, user);
+                    GravarEventosAlteracoesConfiguracaoArquivo(propriedade.Name, Convert.ToString(propriedade.GetValue(confArquivo)), confAnterior, user);
                 }
             }
         }
@@ -474,13 +474,13 @@ namespace Talledex.UAU.Geral.AppService.Arquivos {
 
         public List<T> ConsultarHistoricoArquivoVinculado<T>(List<string> CaminhoArq = null, DateTime? DataInicio = null, DateTime? DataFim = null) where T : class, IHistoricoArquivoVinculado {
             // When neither date is given, both are sent as DateTime.MinValue. If only one is
-            // given, the missing one becomes an empty string and DateTime.Parse throws.
+            // given, the missing one is sent as DateTime.MinValue.
             if (!DataInicio.HasValue && !DataFim.HasValue) {
                 DataInicio = DateTime.MinValue;
                 DataFim = DateTime.MinValue;
             }
             var lst = ConvertToList<T>(gerAnexo.ConsultarHistoricoArquivoVinculado(CaminhoArq,
-                DateTime.Parse(DataInicio.ToString()), DateTime.Parse(DataFim.ToString())).GetDataSet().Tables[0]);
+                DataInicio.GetValueOrDefault(), DataFim.GetValueOrDefault()).GetDataSet().Tables[0]);
             // Splits the stored full path into folder and file name. For example, "\\srv\a\b.pdf"
             // becomes "\\srv\a" and "b.pdf".
             foreach (var item in lst) {
@@ -509,8 +509,8 @@ namespace Talledex.UAU.Geral.AppService.Arquivos {
 
         #region Envio de E-mail
         public IArquivosResultado EnviarEmail<T>(T item, string usr) where T : class, IEnviarEmail {
-            // result, resultado and emailMensagem are instance fields reused across calls.
-            // Recipients added by an earlier send on the same instance stay in the message.
+            // result and resultado are instance fields reused across calls. emailMensagem is
+            // created anew for each message, so earlier recipients are not kept.
             result.Sucesso = false;
             var envio = emailSmtpServidor.InicializarServidor(EmailSmtpServidor.TipoContaEmail.Usuario, usr, 0);
             // InicializarServidor's return is compared through its text form, so only a value that
@@ -554,6 +554,7 @@ namespace Talledex.UAU.Geral.AppService.Arquivos {
         }
 
         private void ConfigurarMensagemEmail<T>(T item) where T : class, IEnviarEmail {
+            emailMensagem = new EmailMensagem();
             if (item.CopiaOculta && !string.IsNullOrEmpty(item.TextoCopiaOculta)) {
                 string[] copiaOculta = item.TextoCopiaOculta.Split(';');
                 for (int i = 0; i < copiaOculta.Length; i++) {
