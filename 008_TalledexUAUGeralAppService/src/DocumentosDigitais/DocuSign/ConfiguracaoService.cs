@@ -83,6 +83,12 @@ namespace Talledex.UAU.Geral.AppService.DocumentosDigitais.DocuSign
                     // "false", means production (1).
                     item.AmbienteProducao = string.IsNullOrEmpty(ls.Valor_intc) ? (byte)0 : ls.Valor_intc == "0" ? (byte)0 : (byte)1;
                 }
+                else if (key == this.dominio.Ativo)
+                {
+                    // Saved as "0" or "1" through byte.ToString; only "1" means active, as in the
+                    // domain's GravarConfiguracao.
+                    item.Ativo = ls.Valor_intc == "1" ? (byte)1 : (byte)0;
+                }
             }
 
             return item;
