@@ -50,8 +50,7 @@ namespace Talledex.UAU.Geral.AppService.DocumentosDigitais
             this.EnvelopeSeniorXSign.Executando += new Talledex.UAU.DocumentosDigitais.Helpers.DocumentosDigitaisEventHandler(Gestao_Executando);
         }
         /// <summary>
-        /// codigoDoEnvelope is accepted but never forwarded; the domain call always gets null in
-        /// that position, so filtering by envelope code has no effect here.
+        /// codigoDoEnvelope is forwarded to the domain call to filter by envelope code.
         /// </summary>
         public List<T> ConsultarEnvelopesDeDocumentos<T>(DateTime? dataInicio = null, DateTime? DataFim = null, string Status = null, int? codigoDoEnvelope = null, string ServicosAssinatura = null, List<int> ProcSemPerm = null) where T : class, IGestaoDeAssinaturasModel
         {
@@ -64,7 +63,7 @@ namespace Talledex.UAU.Geral.AppService.DocumentosDigitais
                 map = string.Join(",", ProcSemPerm);
             }
 
-            return dominio.ConsultarEnvelopesDeDocumentos(dataInicio, DataFim, Status, null, ServicosAssinatura, map).Select(x =>
+            return dominio.ConsultarEnvelopesDeDocumentos(dataInicio, DataFim, Status, codigoDoEnvelope, ServicosAssinatura, map).Select(x =>
             {
                 T item = Activator.CreateInstance<T>();
                 item.Status = x.Status;
