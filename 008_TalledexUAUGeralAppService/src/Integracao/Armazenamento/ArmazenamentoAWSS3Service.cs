@@ -79,9 +79,8 @@ namespace Talledex.UAU.Geral.AppService.Integracao.Armazenamento
             // there for later calls on this thread until a reload.
             servicoConfiguracoes.AWSKey = awskey;
             servicoConfiguracoes.AWSSecret = awssecret;
-            // The list is fetched as List<object>, so the "as" cast gives null for any T other
-            // than object.
-            return servicoConfiguracoes.ObterBuckets<object>() as List<T>;
+            // The list is fetched with the element type asked for by the caller.
+            return servicoConfiguracoes.ObterBuckets<T>();
         }
 
         public bool CriarBucket(string nome, string regiao, string awsKey, string awsSecret)
