@@ -35,9 +35,8 @@ namespace Talledex.UAU.Geral.AppService.Integracao.HCM {
         public static TypeSafeAgrupdoresContabeis Locrat => new TypeSafeAgrupdoresContabeis("LOCRAT", "Local do organograma (Padrão para rateio)",6,true,false);
         
         /// <summary>
-        /// Datlan, Debcre and Concre are not in ObtenhaListaDoEnumerador, so ObtenhaPorValor
-        /// returns null for their codes and they are absent from the required list despite Padrao
-        /// being true.
+        /// Datlan, Debcre and Concre are in ObtenhaListaDoEnumerador, so ObtenhaPorValor
+        /// finds their codes and, with Padrao true, they appear in the required list.
         /// </summary>
         public static TypeSafeAgrupdoresContabeis Datlan => new TypeSafeAgrupdoresContabeis("DATLAN", "Data do lançamento",31,true,false);
 
@@ -114,7 +113,7 @@ namespace Talledex.UAU.Geral.AppService.Integracao.HCM {
                 Numcad, Codcal, Codclc, Clcpdb, Natdes,Hispad, Cplhis,
                 Opcctb, Filctb, Filctp, Orictb, Defcon, Codrat, Taborg,
                 Tabeve, Numdoc,Codoem,Seqpag,Seqlot,Confin,Codaux,Codfor,
-                Ratpad
+                Ratpad, Datlan, Debcre, Concre
             }.OrderBy(x=>x.GridOrder).ToList();
         }
 
