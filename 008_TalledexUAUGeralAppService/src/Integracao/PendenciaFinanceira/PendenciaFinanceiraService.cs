@@ -176,9 +176,9 @@ namespace Talledex.UAU.Geral.AppService.Integracao.PendenciaFinanceira
             catch (Exception)
             {
                 // Any failure in the mapping, such as a missing parent item or a null ValTit_pfh
-                // or ValRat_pfhr, turns into a null element instead of an exception, so callers of
-                // ObterPendenciasConfirmadas can get null entries in the list.
-                return null;
+                // or ValRat_pfhr, is passed on to the caller of ObterPendenciasConfirmadas as an
+                // exception.
+                throw;
             }
         }
     }
