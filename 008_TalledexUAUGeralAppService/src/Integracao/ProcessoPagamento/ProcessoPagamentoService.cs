@@ -358,10 +358,9 @@ namespace Talledex.UAU.Geral.AppService.Integracao.ProcessoPagamento
             entity.AgruparProcesso_iph = BoolParaByte(value.AgruparProcesso_iph);
             entity.AgruparComOutrosCIF_iph = BoolParaByte(value.AgruparComOutrosCIF_iph);
             entity.CodFornProcAgrupado_iph = value.FornecedorProcAgrupadoSelected?.Cod_pes;
-            // Only an encargo item whose TipoImposto is still at -1 (the "none chosen" value set
-            // on load) stores null; any other case stores TipoImposto as is, so a non-encargo item
-            // stores its value too.
-            entity.TipoImposto_iph = (value.Encargo_iph && value.TipoImposto == -1) ? default(int?) : value.TipoImposto;
+            // An item whose TipoImposto is still at -1 (the "none chosen" value set on load)
+            // stores null; any other value is stored as is.
+            entity.TipoImposto_iph = (value.TipoImposto == -1) ? default(int?) : value.TipoImposto;
             // The tax code is stored by its Identificador, matching how CodReceita is rebuilt from
             // NumCimp_iph on load.
             entity.NumCimp_iph = value.CodReceita == null ? default(int?) : value.CodReceita.Identificador;
