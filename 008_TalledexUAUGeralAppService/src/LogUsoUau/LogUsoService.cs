@@ -15,6 +15,7 @@ namespace Talledex.UAU.Geral.AppService.LogUsoUau
             public bool BancoDadosTeste { get; set; }
         }
         private static InfoServiceLog Registro;
+        private static readonly object RegistroLock = new object();
 
 
         public void RegistrarLogUso<T>(T value) where T : class, ILogUsoUau
@@ -27,12 +28,19 @@ namespace Talledex.UAU.Geral.AppService.LogUsoUau
             // statically.
             if (Registro == null)
             {
-                Registro = new InfoServiceLog();
-                Registro.Gerenciadora = new GerLogUsoSistema();
-                GerRegistro gerRegistro = new GerRegistro();
-                // Holds true when the check says the database is not a test database; the value
-                // feeds BancoTipoProducao_lus.
-                Registro.BancoDadosTeste = (gerRegistro.VerificarTipoBancoTeste() == false);
+                lock (RegistroLock)
+                {
+                    if (Registro == null)
+                    {
+                        InfoServiceLog novoRegistro = new InfoServiceLog();
+                        novoRegistro.Gerenciadora = new GerLogUsoSistema();
+                        GerRegistro gerRegistro = new GerRegistro();
+                        // Holds true when the check says the database is not a test database; the value
+                        // feeds BancoTipoProducao_lus.
+                        novoRegistro.BancoDadosTeste = (gerRegistro.VerificarTipoBancoTeste() == false);
+                        Registro = novoRegistro;
+                    }
+                }
             }
 
             LogUsoSistemaInfo log = ConverterModelParaInfo<LogUsoSistemaInfo>(value);
