@@ -162,6 +162,8 @@ namespace Talledex.UAU.Obras.Planejamento.ControleCurvaObra
         /// </summary>
         public void GerarArquivoBranco(string caminhoArquivo)
         {
+            // An existing file is replaced, not opened: its sheet of the same name would make Add throw.
+            File.Delete(caminhoArquivo);
             var arquivo = new FileInfo(caminhoArquivo);
             using (var pacote = new ExcelPackage(arquivo))
             {
@@ -201,6 +203,8 @@ namespace Talledex.UAU.Obras.Planejamento.ControleCurvaObra
         /// </summary>
         public void GerarArquivoSelecao(string caminhoArquivo, IConstructionCurvePercent[] projecoesSeleciodas)
         {
+            // An existing file is replaced, not opened: its sheet of the same name would make Add throw.
+            File.Delete(caminhoArquivo);
             var arquivo = new FileInfo(caminhoArquivo);
             using (var pacote = new ExcelPackage(arquivo))
             {
@@ -287,7 +291,7 @@ namespace Talledex.UAU.Obras.Planejamento.ControleCurvaObra
                                 // Only digits are accepted before short.Parse. The pattern also
                                 // allows an empty string, but extraction already drops blank
                                 // company codes.
-                                if (ExpressaoValida(obra.Key.Empresa, "^[0-9]*$"))
+                                if (ExpressaoValida(obra.Key.Empresa, "^[0-9]*$") && short.TryParse(obra.Key.Empresa, out _))
                                 {
                                     if (UAUPermissao.ValidarPermissaoSemAlerta(short.Parse(obra.Key.Empresa), obra.Key.Obra, "OBCURVAOBRA", PermissaoAcesso.PermiteAutorizar))
                                     {
@@ -481,7 +485,7 @@ namespace Talledex.UAU.Obras.Planejamento.ControleCurvaObra
                             var projecoesPorObra = projecoesArquivo.GroupBy(x => new { x.Empresa, x.Obra }).ToList();
                             foreach (var obra in projecoesPorObra)
                             {
-                                if (ExpressaoValida(obra.Key.Empresa, "^[0-9]*$"))
+                                if (ExpressaoValida(obra.Key.Empresa, "^[0-9]*$") && short.TryParse(obra.Key.Empresa, out _))
                                 {
                                     if (UAUPermissao.ValidarPermissaoSemAlerta(short.Parse(obra.Key.Empresa),
                                         obra.Key.Obra, "OBCURVAOBRA", PermissaoAcesso.PermiteAutorizar))
@@ -636,8 +640,7 @@ namespace Talledex.UAU.Obras.Planejamento.ControleCurvaObra
             string mesArquivo, string empresaArquivo, string obraArquivo, out StringBuilder mensagem)
         {
             var temSucesso = true;
-            // Safe here, because callers checked the company code is digits only. A code too large
-            // for int would still throw.
+            // Safe here, because callers checked the company code is digits only and fits a short.
             var empresa = int.Parse(empresaArquivo);
             var percentual = decimal.Zero;
             mensagem = new StringBuilder();
@@ -648,8 +651,8 @@ namespace Talledex.UAU.Obras.Planejamento.ControleCurvaObra
             }
 
             // Digits, commas and dots only, so negative values and signs are rejected. An empty
-            // cell matches the pattern and then fails in decimal.Parse.
-            if (!ExpressaoValida(percentualArquivo, "^[0-9,.]*$"))
+            // cell matches the pattern and is then rejected by decimal.TryParse.
+            if (!ExpressaoValida(percentualArquivo, "^[0-9,.]*$") || !decimal.TryParse(percentualArquivo, out percentual))
             {
                 mensagem.AppendLine(" - O valor do percentual " + percentualArquivo + " do mês " + mesArquivo + " da empresa " + empresaArquivo +
                     " e obra " + obraArquivo + ", não é uma cadeia de caracteres válida.");
