@@ -83,7 +83,7 @@ namespace ParcelasTempProxy {
 
                 switch (modelIndex) {
                     case (int)ModelsIndex.RelatorioClassificationIndex:
-                        response = null;
+                        response.Body = null;
 
                         break;
 
@@ -152,6 +152,8 @@ namespace ParcelasTempProxy {
                                         Params.DtmPrimeiroReajuste
                                     );
 
+                                    response.Body = Param21.ToString();
+
                                     break;
                                 }
 
@@ -194,6 +196,9 @@ namespace ParcelasTempProxy {
                                                                                  Params.BlnJurContrato,
                                                                                  ref Param7,
                                                                                  ref Param8);
+                                    Params.DblPrincReal = Param7;
+                                    Params.DblJurosReal = Param8;
+                                    response.Body = JsonConvert.SerializeObject(Params);
                                     break;
                                 }
 
