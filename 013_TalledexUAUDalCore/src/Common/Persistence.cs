@@ -79,10 +79,12 @@ namespace Talledex.UAU.Dal.Core.Common
             using (SqlConnection con = new SqlConnection(_connectionString))
             {
                 con.Open();
-                // MAX over an empty table returns DBNull, so the int cast throws when the table
-                // has no rows.
+                // MAX over an empty table returns DBNull, so a table with no rows gives 0.
                 using (SqlCommand com = new SqlCommand(string.Format("SELECT MAX({0}) FROM {1}", DelimitarNome(nomeColunaId), DelimitarNome(nomeTabela)), con) { CommandTimeout = _commandTimeout })
-                    return (int)com.ExecuteScalar();
+                {
+                    object ultimo = com.ExecuteScalar();
+                    return (ultimo == null || ultimo == DBNull.Value) ? 0 : (int)ultimo;
+                }
             }
         }
 
