@@ -16,6 +16,11 @@ namespace Talledex.UAU.Dal.Core.SqlServer.Commands
         /// </summary>
         private static ConcurrentDictionary<UauSqlLanguageTypes, SqlConnectionLanguage> _languageInstalledLanguages;
 
+        /// <summary>
+        /// Guards the first fill of the catalogue.
+        /// </summary>
+        private static readonly object _installedLanguagesSync = new object();
+
         public SqlConnectionLanguage()
         {
         }
@@ -64,6 +69,7 @@ namespace Talledex.UAU.Dal.Core.SqlServer.Commands
         {
             get
             {
+                lock (_installedLanguagesSync)
                 if (_languageInstalledLanguages == null)
                 {
                     // Keys are all distinct, so each TryAdd on this fresh dictionary succeeds.
