@@ -26,6 +26,7 @@ namespace Talledex.UAU.Dal.Core.SqlServer.Commands
 
         public UauSqlException(SqlException value)
         {
+            this.valueSqlMaster = value;
             // A null exception or a null Errors collection gives an empty InnerException array, so
             // it is never null after construction.
             if (value?.Errors != null)
