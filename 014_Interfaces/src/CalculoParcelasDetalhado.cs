@@ -232,14 +232,14 @@ public class CalculoParcelasDetalhado : System.IDisposable
     }
 
     /// <summary>
-    /// Appends all rows of another instance; the lock serialises access to this table, but rows
-    /// from the parallel loop can arrive in any order, so the source order is not kept.
+    /// Appends all rows of another instance; the lock serialises access to this table, and rows
+    /// are appended in the source order.
     /// </summary>
     public void AddItem(CalculoParcelasDetalhado Item)
     {
         try
         {
-            System.Threading.Tasks.Parallel.ForEach(Item.ItensValue.AsEnumerable(), i =>
+            foreach (var i in Item.ItensValue.AsEnumerable())
                 {
                     lock (ItensValue)
                     {
@@ -248,7 +248,7 @@ public class CalculoParcelasDetalhado : System.IDisposable
                             NovaLinha[string.Format("COL{0}", j.ToString("00"))] = i[string.Format("COL{0}", j.ToString("00"))];
                         ItensValue.Rows.Add(NovaLinha);
                     }
-                });
+                }
         }
         catch (Exception ex)
         {
