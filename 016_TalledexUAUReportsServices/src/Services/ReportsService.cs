@@ -142,6 +142,7 @@ namespace Talledex.UAU.Reports.Services.Services
             }
             catch (Exception)
             {
+                report?.Dispose();
                 throw;
             }
         }
@@ -168,6 +169,7 @@ namespace Talledex.UAU.Reports.Services.Services
             if (valueReportsContext != null)
             {
                 valueReportsContext.Dispose();
+                valueReportsContext = null;
             }
             GC.SuppressFinalize(this);
             GC.Collect();
