@@ -220,9 +220,12 @@ namespace Talledex.UAU.DocumentosDigitais.AssineOnline
             acesso.ObterTokeAcesso();
 
             if (!acesso.ConfiguracaoValida)
+            {
                 OnExecutando(false, acesso.Erros.detail);
+                return false;
+            }
 
-            // The webhook step still runs when the token step failed; it makes its own token
+            // The webhook step runs only when the token step succeeded; it makes its own token
             // request and may overwrite ConfiguracaoValida, so the final result reflects only this
             // step.
             acesso.CadastrarWebhook(BuscarUrlRedirecionamento());
