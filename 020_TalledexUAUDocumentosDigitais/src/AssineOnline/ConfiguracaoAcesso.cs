@@ -38,8 +38,10 @@ namespace Talledex.UAU.DocumentosDigitais.AssineOnline
                 {
                     var documentosService = unitOfWork.NewService<IDocumentosDigitaisService>();
                     IIntegracao integracao = documentosService.ConsultarUltimaIntegracaoCadastrada(IntegracaoTipos.GetNome_int().AssineOnLine);
-                    // Assumes an integration exists; if none is registered, integracao is null and
-                    // reading Num_int throws.
+                    // If no integration is registered, an instance without settings is returned and
+                    // not stored, so a later registration is still picked up.
+                    if (integracao == null)
+                        return new ConfiguracaoAcesso(new List<IIntegracaoConfig>(), null);
                     acesso = new ConfiguracaoAcesso(documentosService.ConsultarConfiguracao(integracao.Num_int).ToList(), integracao);
                 }
             }
@@ -102,10 +104,10 @@ namespace Talledex.UAU.DocumentosDigitais.AssineOnline
         /// <returns><c>true</c> se o tempo atual é maior que a hora de expiração do token.;<c>false</c> se o tempo atual não é maior que a hora de expiração do token.</returns>
         public bool Expirou()
         {
-            // Treats the token as expired 15 minutes early. Mixes UtcNow with ExpiraEm, which is
-            // set from local time; for example, with expires_in of 3600 issued at 10:00 local
+            // Treats the token as expired 15 minutes early. Compares local time with ExpiraEm, which
+            // is set from local time; for example, with expires_in of 3600 issued at 10:00 local
             // time, ExpiraEm is 11:00 local.
-            return DateTime.UtcNow.AddMinutes(-15) > ExpiraEm;
+            return DateTime.Now.AddMinutes(15) > ExpiraEm;
         }
 
         /// <summary>
