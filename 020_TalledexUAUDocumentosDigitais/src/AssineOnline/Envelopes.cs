@@ -550,7 +550,7 @@ namespace Talledex.UAU.DocumentosDigitais.AssineOnline
                     {
                         if (retorno.ExecucaoSucesso)
                         {
-                            OnExecutando(false, "O documento foi cancelado.");
+                            OnExecutando(true, "O documento foi cancelado.");
                         }
                     }
                     else
@@ -579,7 +579,7 @@ namespace Talledex.UAU.DocumentosDigitais.AssineOnline
             {
                 if (!AcessoAutorizado(true))
                 {
-                    OnExecutando(false, "Não foi possivel Obter token, erro retornado pela assine online: " + _acessoAssineOnLine.Erros.detail +". Verifique em Utilitarios -> Configuração de integração -> Assinaturas Digitais.");
+                    OnExecutando(false, "Não foi possivel Obter token, erro retornado pela assine online: " + _acessoAssineOnLine?.Erros?.detail +". Verifique em Utilitarios -> Configuração de integração -> Assinaturas Digitais.");
                     return false;
                 }
                 ApiMethodRoute route = this.CreateApiMetodoBaixarDocumentos(numeroExterno);
