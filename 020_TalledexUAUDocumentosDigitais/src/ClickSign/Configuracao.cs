@@ -221,7 +221,7 @@ namespace Talledex.UAU.DocumentosDigitais.ClickSign
             {
                 IDocumentosDigitaisService service = unitOfWork.NewService<IDocumentosDigitaisService>();
                 configuracoes.Add(service.IntegracaoConfigCreateNew(0, Constantes.KEY_token, usuario));
-                configuracoes.Add(service.IntegracaoConfigCreateNew(0, Constantes.KEY_token, ConfiguracaoAcesso.EnCriptografar(senha)));
+                configuracoes.Add(service.IntegracaoConfigCreateNew(0, Constantes.KEY_hmac, ConfiguracaoAcesso.EnCriptografar(senha)));
             }
             ConfiguracaoAcesso configuracao = ConfiguracaoAcesso.CriarValidacao(configuracoes);
             configuracao.ObterTokeAcesso();
