@@ -842,7 +842,7 @@ namespace Talledex.UAU.DocumentosDigitais.ClickSign
                         {
                             if (response2.ExecucaoSucesso)
                             {
-                                OnExecutando(false, $"O documento foi cancelado.");
+                                OnExecutando(true, $"O documento foi cancelado.");
                             }
                         }
                         else
