@@ -107,10 +107,17 @@ namespace Talledex.UAU.DocumentosDigitais.DocuSign
             var jwt = new JWTDocuSign(Constantes.UrlDocuSign(AmbienteProducao).Replace("https://", string.Empty).Replace("http://", string.Empty), config.Valor_intc, expiraEmHoras: 4, scopoAss: "signature impersonation");
 
             config = ItensConfiguracao.Where(x => x.Configuracao_intc == Constantes.KEY_IntegrationKey).FirstOrDefault();
-            // Only the private key is checked for absence. A missing integration key or user name
-            // throws a NullReferenceException here instead of the configuration message.
+            // A missing integration key or user name is reported with the configuration message.
+            if (config == null)
+            {
+                throw new Exception("Não existe uma configuração valida para usar a DocuSign. Verifique em Utilitarios -> Confirugação de integração -> Assinaturas Digitais.");
+            }
             jwt.IdCliente = config.Valor_intc;
             config = ItensConfiguracao.Where(x => x.Configuracao_intc == Constantes.KEY_UserName).FirstOrDefault();
+            if (config == null)
+            {
+                throw new Exception("Não existe uma configuração valida para usar a DocuSign. Verifique em Utilitarios -> Confirugação de integração -> Assinaturas Digitais.");
+            }
             jwt.NomeUsuario = config.Valor_intc;
             var token = jwt.GetTokenDocuSign().ToString();
             var request = CreateApiMetodoToken(token);
