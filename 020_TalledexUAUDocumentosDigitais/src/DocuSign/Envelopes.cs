@@ -95,7 +95,7 @@ namespace Talledex.UAU.DocumentosDigitais.DocuSign
                     int status = GetValorStatus(envSummary.Status);
                     if (status < 0)
                     {
-                        OnExecutando(false, $"O status do envelope vindo da DocuSign de valor {(byte)status}, não corresponde a nenhum item do layout de integração atual com o UAU.");
+                        OnExecutando(false, $"O status do envelope vindo da DocuSign de valor {envSummary.Status}, não corresponde a nenhum item do layout de integração atual com o UAU.");
                         return false;
                     }
 
@@ -403,7 +403,7 @@ namespace Talledex.UAU.DocumentosDigitais.DocuSign
                     }
                     else if (resposta.ExecucaoSucesso)
                     {
-                        OnExecutando(false, "O documento foi cancelado.");
+                        OnExecutando(true, "O documento foi cancelado.");
                         return true;
                     }
                 }
