@@ -316,7 +316,7 @@ namespace Talledex.UAU.DocumentosDigitais
         /// <summary>
         /// Each row's status is turned into a description using that row's own provider.
         /// Convert.ToInt32 throws if StatusDoEnvelope is empty or not numeric. The codigoDoEnvelope
-        /// argument is not passed to the query.
+        /// argument is passed to the query.
         /// </summary>
         public List<DTOEnvelopeDeDocumentos> ConsultarEnvelopesDeDocumentos( DateTime? dataInicio = null, DateTime? DataFim = null, string Status = null, int? codigoDoEnvelope = null, string ServicosAssinatura = null, string listProcSemPerm = null)
         {
@@ -324,7 +324,7 @@ namespace Talledex.UAU.DocumentosDigitais
             using (var unitOfWorkSql = UauUnitOfWorkEx.SqlNewUnitOfWork())
             {
                 var repositorio = unitOfWorkSql.NewService<IDocumentosEnvelopesService>();
-                var dataTable = repositorio.ConsultarDocumentosEnviados(string.Empty, null,Status,dataInicio,DataFim, ServicosAssinatura, true, listProcSemPerm);
+                var dataTable = repositorio.ConsultarDocumentosEnviados(string.Empty, codigoDoEnvelope,Status,dataInicio,DataFim, ServicosAssinatura, true, listProcSemPerm);
                
                 foreach (DataRow item in dataTable.Rows)
                 {
