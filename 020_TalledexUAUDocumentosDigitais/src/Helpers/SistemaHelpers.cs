@@ -46,7 +46,7 @@ namespace Talledex.UAU.DocumentosDigitais.Helpers
         public static string PathFormatUriRestSharp(this string value)
         {
             var uri = new Uri(value);
-            return uri.AbsoluteUri.Substring(7);
+            return uri.AbsoluteUri.Substring(uri.Scheme.Length + Uri.SchemeDelimiter.Length);
         }
 
         /// <summary> Retorna a descrição da formatação de status definida no Enum
