@@ -203,8 +203,9 @@ namespace Talledex.UAU.DocumentosDigitais.SeniorSign
             {
                 ConfiguracaoAcesso configuracao = ConfiguracaoAcesso.CriarInstancia();
                 Constantes.SetAmbiente(producao);
-                // An empty user or password returns without a request, so this still reports
-                // success.
+                // An empty user or password makes no request and is reported as a failure.
+                if (String.IsNullOrEmpty(usuario) || String.IsNullOrEmpty(senha))
+                    throw new ArgumentException();
                 configuracao.ObterTokenAcesso(usuario, senha);
                 return true;
             }
