@@ -62,15 +62,14 @@ namespace Talledex.UAU.DocumentosDigitais.SeniorSign
             return acesso;
         }
         /// <summary>
-        /// Treats the token as expired once the current time is more than 21600 s (6 h) past
-        /// ExpiraEm. ExpiraEm is already set 6 h ahead of login, so renewal comes 12 h after the
-        /// last login.
+        /// Treats the token as expired once the current time is past ExpiraEm. ExpiraEm is set
+        /// 6 h ahead of login, so renewal comes 6 h after the last login.
         /// </summary>
         public bool Expirou()
         {
             // ExpiraEm stays at DateTime.MinValue when no token was ever obtained, so such an
             // instance always counts as expired.
-            return DateTime.UtcNow.AddSeconds(-21600) > ExpiraEm;
+            return DateTime.UtcNow > ExpiraEm;
         }
         public void ObterTokenAcesso(string usuario, string senha)
         {
