@@ -436,6 +436,11 @@ namespace Talledex.UAU.DocumentosDigitais.SeniorSign
                                                                 caminhoGED,
                                                                 config.Where(x => x.Configuracao_intc == Constantes.KEY_Username).FirstOrDefault().Valor_intc);
 
+                    if (string.IsNullOrEmpty(idDocServidorUAU))
+                    {
+                        throw new Exception("Ocorreu um erro ao enviar o documento " + doc.Nome_envd + ".");
+                    }
+
                     // The GED document id is written back into the caller's DTO before the
                     // envelope rows are saved, so the stored documents reference the remote ids.
                     doc.ParametroExterno_envd = idDocServidorUAU;
@@ -485,11 +490,11 @@ namespace Talledex.UAU.DocumentosDigitais.SeniorSign
                         // Values of 120 or less pass through unchanged. A missing ConfigsProcesso
                         // gives 0, because Convert.ToInt32 of a null string returns 0.
                         envelope.DaysToExpire = diasParaExpirar > 120 ? 120 : diasParaExpirar;
-                        // DaysToNotify must stay below DaysToExpire. This compares against the
-                        // uncapped diasParaExpirar: with expire 200 and notify 150, notify stays
-                        // 150 while expire is sent as 120. With expire 10 and notify 10, notify
-                        // becomes 9. With both at 0, notify becomes -1.
-                        envelope.DaysToNotify = diasParaNotificar >= diasParaExpirar ? diasParaExpirar - 1 : diasParaNotificar;
+                        // DaysToNotify must stay below DaysToExpire and never below 0. This compares
+                        // against the capped DaysToExpire: with expire 200 and notify 150, expire is
+                        // sent as 120 and notify becomes 119. With expire 10 and notify 10, notify
+                        // becomes 9. With both at 0, notify stays 0.
+                        envelope.DaysToNotify = diasParaNotificar >= envelope.DaysToExpire ? Math.Max(envelope.DaysToExpire - 1, 0) : diasParaNotificar;
                         envelope.Conectors = conectors;
                         envelope.MandatoryView = visualizacaoObrigatoria;
                         envelope.NotifyUser = true;
@@ -590,8 +595,8 @@ namespace Talledex.UAU.DocumentosDigitais.SeniorSign
                                 }
 
                                 // This reports success through the event with the success flag
-                                // false, while the method itself returns true.
-                                OnExecutando(false, "Envelope de documento(s) para ser(em) assinado(s) criados com sucesso.\n" +
+                                // true, matching the method's return value.
+                                OnExecutando(true, "Envelope de documento(s) para ser(em) assinado(s) criados com sucesso.\n" +
                                     "Status atual " + GetDescricaoStatus((EnvelopeStatus)EnvelopeStatus.PENDING));
                             }
                             else
@@ -1658,8 +1663,8 @@ namespace Talledex.UAU.DocumentosDigitais.SeniorSign
                 OnExecutando(false, $"Não foi possível concluir o processo. A SeniorX Sign retornou o seguinte erro:\n{ex.Message}");
             }
 
-            // An empty string means failure. CriarEnvelope still assigns it as the document's
-            // external id and asks for its versions.
+            // An empty string means failure. CriarEnvelope stops without creating the envelope
+            // when it receives it.
             return string.Empty;
         }
 
