@@ -292,8 +292,9 @@ namespace Talledex.UAU.Webhook
       catch (Exception ex)
       {
         // The date and the time of day are stored separately; the time part is placed on
-        // 1900-01-01, using DateTime.Now read three times.
-        var erro = webhookLogService.CreateEvento("Webhook", "Envio de webhook", DateTime.Now.Date, new DateTime(1900, 1, 1, DateTime.Now.Hour, DateTime.Now.Minute, DateTime.Now.Second), "Envio de webhook", "ROOT", "Envio", "Erro ao disparar webhook. Erro: " + ex.Message);
+        // 1900-01-01, using DateTime.Now read once.
+        var agora = DateTime.Now;
+        var erro = webhookLogService.CreateEvento("Webhook", "Envio de webhook", agora.Date, new DateTime(1900, 1, 1, agora.Hour, agora.Minute, agora.Second), "Envio de webhook", "ROOT", "Envio", "Erro ao disparar webhook. Erro: " + ex.Message);
         webhookLogService.InserirEvento(erro);
       }
     }
