@@ -162,9 +162,10 @@ namespace VelraVio.Controller
                         catch (Exception e)
                         {
                             // When the failure happened before the source was resolved there is no
-                            // path to report, so the error is dropped silently.
+                            // path to report, so the error is passed on as it is.
                             if (origem == null)
                             {
+                                CompiladorHelpers.TratarErrosSistema(e);
                                 return;
                             }
                             string ponto = origem.FullName;
@@ -197,13 +198,14 @@ namespace VelraVio.Controller
             // The short pause spaces out calls so successive domains and file handles are less
             // likely to overlap.
             Thread.Sleep(10);
-            // Each call creates a new app domain that is never unloaded; the name carries the time
+            // Each call creates a new app domain that is unloaded after the work; the name carries the time
             // to the second, so names can repeat and are not meant as keys.
             AppDomain domain = AppDomain.CreateDomain("ExecutarVelraVioArqG" + DateTime.Now.ToString("ddMMyyyyHHmmsss"));
             domain.SetData("executor", control);
             // DoCallBack runs the static worker inside the new domain, and the worker finds its
             // input under the "executor" key, so that key must match on both sides.
             domain.DoCallBack(new CrossAppDomainDelegate(ArquivosControl.ExecutarAdicionarArquivoTexto));
+            AppDomain.Unload(domain);
         }
         public static void GravarArquivoLinhas(string path, string[] dados, bool checkout)
         {
@@ -222,6 +224,7 @@ namespace VelraVio.Controller
             AppDomain domain = AppDomain.CreateDomain("ExecutarVelraVioArqG" + DateTime.Now.ToString("ddMMyyyyHHmmsss"));
             domain.SetData("executor", control);
             domain.DoCallBack(new CrossAppDomainDelegate(ArquivosControl.ExecutarGravarArquivoLinhas));
+            AppDomain.Unload(domain);
         }
         public static void GravarArquivoTexto(string path, string dados, bool checkout)
         {
@@ -240,6 +243,7 @@ namespace VelraVio.Controller
             AppDomain domain = AppDomain.CreateDomain("ExecutarVelraVioArqG" + DateTime.Now.ToString("ddMMyyyyHHmmsss"));
             domain.SetData("executor", control);
             domain.DoCallBack(new CrossAppDomainDelegate(ArquivosControl.ExecutarGravarArquivoTexto));
+            AppDomain.Unload(domain);
         }
         public static string[] LerArquivoLinhas(string path, bool executarTempo = true)
         {
@@ -258,9 +262,10 @@ namespace VelraVio.Controller
             // The worker stores its result back under "executor"; a marshalled copy comes back
             // here, so the local instance is replaced by the domain's copy rather than mutated.
             control = domain.GetData("executor") as ArquivosControl;
+            AppDomain.Unload(domain);
             if (control != null)
             {
-                return control.Dados;
+                return control.Dados ?? new string[] { };
             }
 
             // When the copy cannot be read back, an empty array is returned instead of null, so
@@ -277,9 +282,10 @@ namespace VelraVio.Controller
             domain.DoCallBack(new CrossAppDomainDelegate(ArquivosControl.ExecutarLerArquivoTexto));
 
             control = domain.GetData("executor") as ArquivosControl;
+            AppDomain.Unload(domain);
             if (control != null)
             {
-                return control.DadosTexto;
+                return control.DadosTexto ?? String.Empty;
             }
 
             // Same fallback as the line reader: an empty string instead of null.
@@ -331,9 +337,9 @@ namespace VelraVio.Controller
                         info.Refresh();
                     }
 
-                    // AppendText writes UTF-8, not the configured Encoder used when the file is
-                    // first created, so a log can mix encodings.
-                    using (StreamWriter w = File.AppendText(info.FullName))
+                    // Appending uses the same configured Encoder as when the file is first
+                    // created, so a log keeps one encoding.
+                    using (StreamWriter w = new StreamWriter(info.FullName, true, control.Encoder))
                     {
                         w.WriteLine(control.DadosTexto);
                     }
