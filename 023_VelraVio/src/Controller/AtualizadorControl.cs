@@ -1,6 +1,7 @@
 using System;
 using System.Linq;
 using System.IO;
+using System.Text.RegularExpressions;
 using System.Xml.Serialization;
 using Newtonsoft.Json;
 
@@ -52,6 +53,7 @@ namespace VelraVio.Controller
             }
             catch (Exception e)
             {
+                Valido = false;
                 CompiladorHelpers.TratarErrosSistema(e);
             }
         }
@@ -68,9 +70,9 @@ namespace VelraVio.Controller
             try
             {
                 var pesquisa = AtualizadorControl.PalavraReservada.ToLower() + this.ConstanteVersaoBeta.ToLower();
-                // Case-insensitive substring match that skips commented lines (starting with an
-                // apostrophe); only the first match is updated.
-                var index = ArquivoOriginal.ToList().FindIndex(x => x.ToLower().IndexOf(pesquisa) > -1 && !x.Trim().StartsWith("'"));
+                // Case-insensitive match of the whole constant name that skips commented lines
+                // (starting with an apostrophe); only the first match is updated.
+                var index = ArquivoOriginal.ToList().FindIndex(x => Regex.IsMatch(x.ToLower(), Regex.Escape(pesquisa) + @"(?!\w)") && !x.Trim().StartsWith("'"));
                 if (index > -1)
                 {
                     var resultado = ArquivoOriginal[index].IndexOf("=");
@@ -112,7 +114,7 @@ namespace VelraVio.Controller
                 }
 
                 var pesquisa = AtualizadorControl.PalavraReservada.ToLower() + control.ConstanteVersao.ToLower();
-                var index = ArquivoOriginal.ToList().FindIndex(x => x.ToLower().IndexOf(pesquisa) > -1 && !x.Trim().StartsWith("'"));
+                var index = ArquivoOriginal.ToList().FindIndex(x => Regex.IsMatch(x.ToLower(), Regex.Escape(pesquisa) + @"(?!\w)") && !x.Trim().StartsWith("'"));
 
                 if (index > -1)
                 {
@@ -181,6 +183,7 @@ namespace VelraVio.Controller
             else
             {
                 ArquivosControl.GravarArquivoLinhas(this.PathArquivo, this.ArquivoOriginal, CompiladorHelpers.SISTEMA_ExecutarCheckOut);
+                this.ExecutouCheckOut = CompiladorHelpers.SISTEMA_ExecutarCheckOut;
             }
         }
         #endregion
