@@ -198,10 +198,10 @@ namespace VelraVio.Controller
                                     // Each VB6 module waits longer than the one started before it:
                                     // with a delay setting of 2000 ms, the first waits 2000 ms and
                                     // a second running at the same time waits 4000 ms. The counter
-                                    // is shared between tasks without synchronization.
-                                    espera++;
-                                    Thread.Sleep(CompiladorHelpers.SISTEMA_TempoCompilacaoParalela * espera);
-                                    espera--;
+                                    // is shared between tasks and updated atomically.
+                                    int esperaAtual = Interlocked.Increment(ref espera);
+                                    Thread.Sleep(CompiladorHelpers.SISTEMA_TempoCompilacaoParalela * esperaAtual);
+                                    Interlocked.Decrement(ref espera);
                                 }
 
                                 ExecutarVB6(component);
@@ -324,17 +324,19 @@ namespace VelraVio.Controller
                 {
                     // The shared adjustment component gets this component's parameters only for
                     // one call, and the finally block restores them. Components running in
-                    // parallel use the same instance, so they can see each other's values during
-                    // that time.
-                    string DiretorioPara = CompiladorHelpers.SISTEMA_ProgramaAjusteCompilacao.Parametros;
-                    try
+                    // parallel use the same instance, so the lock keeps these steps together.
+                    lock (CompiladorHelpers.SISTEMA_ProgramaAjusteCompilacao)
                     {
-                        CompiladorHelpers.SISTEMA_ProgramaAjusteCompilacao.Parametros = control.Parametros;
-                        ExecutarBat(CompiladorHelpers.SISTEMA_ProgramaAjusteCompilacao);
-                    }
-                    finally
-                    {
-                        CompiladorHelpers.SISTEMA_ProgramaAjusteCompilacao.Parametros = DiretorioPara;
+                        string DiretorioPara = CompiladorHelpers.SISTEMA_ProgramaAjusteCompilacao.Parametros;
+                        try
+                        {
+                            CompiladorHelpers.SISTEMA_ProgramaAjusteCompilacao.Parametros = control.Parametros;
+                            ExecutarBat(CompiladorHelpers.SISTEMA_ProgramaAjusteCompilacao);
+                        }
+                        finally
+                        {
+                            CompiladorHelpers.SISTEMA_ProgramaAjusteCompilacao.Parametros = DiretorioPara;
+                        }
                     }
                 }
 
@@ -389,10 +391,11 @@ namespace VelraVio.Controller
                     }
 
                     // Only reached on the last attempt when compilation failed; the text after the
-                    // "(CoreCompile destino) ->" marker is kept. If the marker is absent, IndexOf
-                    // gives -1 and the substring starts at position 23.
+                    // "(CoreCompile destino) ->" marker is kept. If the marker is absent, the
+                    // whole output is kept.
+                    int marcador = __Process.Mensagens.IndexOf("(CoreCompile destino) ->");
                     exx = new Exception(string.Format("Ocorreu um erro ao compilar o {0}. Descrição:\n{1}",
-                                                                control.NomeComando, __Process.Mensagens.Substring(__Process.Mensagens.IndexOf("(CoreCompile destino) ->") + 24)));
+                                                                control.NomeComando, marcador < 0 ? __Process.Mensagens : __Process.Mensagens.Substring(marcador + 24)));
                 }
 
                 if (exx != null)
@@ -446,15 +449,18 @@ namespace VelraVio.Controller
 
                 if (control.ExecutarProgramaReferencias)
                 {
-                    string DiretorioPara = CompiladorHelpers.SISTEMA_ProgramaAjusteCompilacao.Parametros;
-                    try
+                    lock (CompiladorHelpers.SISTEMA_ProgramaAjusteCompilacao)
                     {
-                        CompiladorHelpers.SISTEMA_ProgramaAjusteCompilacao.Parametros = control.Parametros;
-                        ExecutarBat(CompiladorHelpers.SISTEMA_ProgramaAjusteCompilacao);
-                    }
-                    finally
-                    {
-                        CompiladorHelpers.SISTEMA_ProgramaAjusteCompilacao.Parametros = DiretorioPara;
+                        string DiretorioPara = CompiladorHelpers.SISTEMA_ProgramaAjusteCompilacao.Parametros;
+                        try
+                        {
+                            CompiladorHelpers.SISTEMA_ProgramaAjusteCompilacao.Parametros = control.Parametros;
+                            ExecutarBat(CompiladorHelpers.SISTEMA_ProgramaAjusteCompilacao);
+                        }
+                        finally
+                        {
+                            CompiladorHelpers.SISTEMA_ProgramaAjusteCompilacao.Parametros = DiretorioPara;
+                        }
                     }
                 }
 
