@@ -680,7 +680,7 @@ namespace VelraVio.Controller
             // valid UTF-8 throws while reading instead of being replaced. That throw is how this
             // method tells UTF-8 files from the legacy ones.
             Encoding enc = Encoding.GetEncoding("utf-8", new EncoderExceptionFallback(), new DecoderExceptionFallback());
-            FileStream fileStream = new FileStream(pathFile, FileMode.Open);
+            FileStream fileStream = new FileStream(pathFile, FileMode.Open, FileAccess.Read);
             string encoding;
             // The last argument (leaveOpen = true) keeps fileStream open after the reader is
             // disposed, so it is closed explicitly below. Detection of a byte order mark is on, so
