@@ -107,6 +107,7 @@ namespace VelraVio.Controller
             // stored, not the instance created here; if the callback failed before storing, this
             // is the unchanged input with Sucesso false.
             exec = current.GetData("executor") as ExecutorProcesso;
+            AppDomain.Unload(current);
             return exec;
         }
 
@@ -151,6 +152,7 @@ namespace VelraVio.Controller
             current.SetData("executor", exec);
             current.DoCallBack(ExecutarAppDomain);
             exec = current.GetData("executor") as ExecutorProcesso;
+            AppDomain.Unload(current);
             return exec;
         }
 
@@ -178,36 +180,38 @@ namespace VelraVio.Controller
 
                 ExecutorProcesso exec = AppDomain.CurrentDomain.GetData("executor") as ExecutorProcesso;
 
-                Process p = new Process();
-                p.StartInfo.FileName = exec.PathExecucao;
-                // UseShellExecute must be false to redirect output, and with it false the "runas"
-                // verb has no effect.
-                p.StartInfo.UseShellExecute = false;
-                p.StartInfo.CreateNoWindow = true;
-                p.StartInfo.RedirectStandardOutput = true;
-                // Console tools write in the OEM code page, so decoding with it keeps accented
-                // characters readable.
-                p.StartInfo.StandardOutputEncoding = Encoding.GetEncoding(CultureInfo.CurrentCulture.TextInfo.OEMCodePage);
+                using (Process p = new Process())
+                {
+                    p.StartInfo.FileName = exec.PathExecucao;
+                    // UseShellExecute must be false to redirect output, and with it false the "runas"
+                    // verb has no effect.
+                    p.StartInfo.UseShellExecute = false;
+                    p.StartInfo.CreateNoWindow = true;
+                    p.StartInfo.RedirectStandardOutput = true;
+                    // Console tools write in the OEM code page, so decoding with it keeps accented
+                    // characters readable.
+                    p.StartInfo.StandardOutputEncoding = Encoding.GetEncoding(CultureInfo.CurrentCulture.TextInfo.OEMCodePage);
 
-                if (exec.UsarAdministrador)
-                    p.StartInfo.Verb = "runas";
+                    if (exec.UsarAdministrador)
+                        p.StartInfo.Verb = "runas";
 
-                if (!string.IsNullOrEmpty(exec.IniciarEm))
-                    p.StartInfo.WorkingDirectory = exec.IniciarEm;
+                    if (!string.IsNullOrEmpty(exec.IniciarEm))
+                        p.StartInfo.WorkingDirectory = exec.IniciarEm;
 
-                p.StartInfo.Arguments = " " + exec.Parametros;
+                    p.StartInfo.Arguments = " " + exec.Parametros;
 
-                p.Start();
-                // Output is read fully before the process ends; only stdout is captured, not
-                // stderr.
-                exec.Mensagens = Encoding.UTF8.GetString(Encoding.UTF8.GetBytes(p.StandardOutput.ReadToEnd()));
+                    p.Start();
+                    // Output is read fully before the process ends; only stdout is captured, not
+                    // stderr.
+                    exec.Mensagens = Encoding.UTF8.GetString(Encoding.UTF8.GetBytes(p.StandardOutput.ReadToEnd()));
+                }
 
                 // Success when no expected text was given and there was no output, or when the
-                // output contains the expected text; an empty expected text matches any output,
-                // since Contains("") is true.
+                // output contains the expected text; an empty or null expected text matches any
+                // output, since Contains("") is true.
                 exec.Sucesso = (string.IsNullOrEmpty(exec.MensagemSucesso) &&
                             string.IsNullOrEmpty(exec.Mensagens)) ||
-                            (exec.Mensagens.Contains(exec.MensagemSucesso));
+                            (exec.Mensagens.Contains(exec.MensagemSucesso ?? string.Empty));
 
                 AppDomain.CurrentDomain.SetData("executor", exec);
             }
