@@ -34,8 +34,8 @@ namespace VelraVio.Controller
                     msgDebug = "Registro de tipos executado com êxito";
 
                 // For RegAsm, success is recognised by its Portuguese-language output; for other
-                // tools msgDebug is empty and IndexOf("") is 0, so this always returns true.
-                if (resultado.Mensagens.ToLower().IndexOf(msgDebug.ToLower()) > -1)
+                // tools msgDebug is empty, so the process's own success flag decides.
+                if (msgDebug.Length > 0 && resultado.Mensagens.ToLower().IndexOf(msgDebug.ToLower()) > -1)
                     return true;
 
                 return resultado.Sucesso;
