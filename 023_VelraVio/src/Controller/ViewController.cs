@@ -358,7 +358,7 @@ namespace VelraVio.Controller
             {
                 CompiladorHelpers.TratarErrosSistema(ex);
             }
-            return true;
+            return false;
         }
         /// <summary>
         /// Valida se pode iniciar a Compilação do Módulo
@@ -374,7 +374,7 @@ namespace VelraVio.Controller
             {
                 CompiladorHelpers.TratarErrosSistema(ex);
             }
-            return true;
+            return false;
         }
         /// <summary>
         /// Inicia a Compilação dos componentes
@@ -402,7 +402,7 @@ namespace VelraVio.Controller
                         break;
                     }
                 }
-                Mensagens.AtualizarControlesEMensagens(true, "Compilação concluída com sucesso");
+                Mensagens.AtualizarControlesEMensagens(!CompiladorHelpers.SISTEMA_Abortar, CompiladorHelpers.SISTEMA_Abortar ? "Ocorreu um erro ao tentar compilar um dos componentes." : "Compilação concluída com sucesso");
                 // Abort is set again at the end, so any callback that arrives after the run treats
                 // its item as cancelled.
                 CompiladorHelpers.SISTEMA_Abortar = true;
@@ -508,7 +508,7 @@ namespace VelraVio.Controller
                 CompiladorHelpers.SISTEMA_Abortar = false;
                 var Compilador = new CompiladorControl(this.TabelaModulos.Where(x => x.Selecionado).Select(x => x.Controle()).OrderBy(x => x.ID).ToArray(), this);
                 Compilador.Executar();
-                Mensagens.AtualizarControlesEMensagens(true, "Compilação concluída com sucesso");
+                Mensagens.AtualizarControlesEMensagens(!CompiladorHelpers.SISTEMA_Abortar, CompiladorHelpers.SISTEMA_Abortar ? "Ocorreu um erro ao tentar compilar um dos componentes." : "Compilação concluída com sucesso");
                 CompiladorHelpers.SISTEMA_Abortar = true;
             }
             catch (Exception ex)
