@@ -349,18 +349,19 @@ namespace VelraVio.Registros
                     // so the reported position can skip or repeat numbers. Only the top-level call
                     // (total 0) reports progress; nested calls pass the child's SubKeyCount as
                     // total, so they stay silent.
-                    pos = pos + 1 + posMais;
-                    ProgressoRegistro?.Invoke(pos, key.SubKeyCount + totalMais, "Fazendo a pesquisa na chave " + x);
+                    pos = pos + 1;
+                    ProgressoRegistro?.Invoke(pos + posMais, totalMais > 0 ? totalMais : key.SubKeyCount, "Fazendo a pesquisa na chave " + x);
                 }
 
-                var rg2 = key.OpenSubKey(x);
-
-                // OpenSubKey returns null when the subkey cannot be opened, and rg2.SubKeyCount is
-                // read before the recursive null check.
-                var res2 = PesquisarRegistro(keyPai, pesquisas, rg2, 0, rg2.SubKeyCount);
-                if (res2.Length > 0)
+                using (var rg2 = key.OpenSubKey(x))
                 {
-                    lock (achados) { achados.AddRange(res2); }
+                    // OpenSubKey returns null when the subkey cannot be opened, and rg2.SubKeyCount is
+                    // read before the recursive null check.
+                    var res2 = PesquisarRegistro(keyPai, pesquisas, rg2, 0, rg2.SubKeyCount);
+                    if (res2.Length > 0)
+                    {
+                        lock (achados) { achados.AddRange(res2); }
+                    }
                 }
             });
 
@@ -425,7 +426,7 @@ namespace VelraVio.Registros
             {
                 try
                 {
-                    var rk = key.OpenSubKey(x);
+                    using (var rk = key.OpenSubKey(x))
                     if (rk != null)
                     {
                         Parallel.ForEach(subValores, y =>
@@ -445,7 +446,8 @@ namespace VelraVio.Registros
                                         FileInfo info = new FileInfo(vlr);
                                         vlr = info.Name.Replace(info.Extension, "") + ".";
 
-                                        if (ValorValido(value, vlr))
+                                        string nomeVal = value.ToString().Trim().Trim('"').Split('\\', '/').Last();
+                                        if (nomeVal.StartsWith(vlr, StringComparison.OrdinalIgnoreCase) && nomeVal.IndexOf('.', vlr.Length) < 0)
                                         {
                                             // CodeBase values are URIs; the scheme is stripped so
                                             // the rest can be handled as a file path by
@@ -517,7 +519,7 @@ namespace VelraVio.Registros
                     .Select(x => new ComponentesRegistros(x)).ToList();
 
                     int pos = 0;
-                    int total = KeySimples.SubKeyCount + KeyComplexasCLSID.SubKeyCount + KeyComplexasTypLib.SubKeyCount;
+                    int total = KeySimples.SubKeyCount + (KeyComplexasCLSID?.SubKeyCount ?? 0) + (KeyComplexasTypLib?.SubKeyCount ?? 0);
 
                     // All matched keys are gathered before any deletion, so deleting does not
                     // change keys that are still being walked.
@@ -527,7 +529,7 @@ namespace VelraVio.Registros
                     // starts after the counts of TypeLib plus CLSID.
                     pos = KeySimples.SubKeyCount + 1;
                     reg.AddRange(PesquisarRegistroComplexas(chaves, KeyComplexasCLSID, new string[] { "*", "InprocServer32" }, new string[] { "", "CodeBase" }, pos, total));
-                    pos = KeySimples.SubKeyCount + KeyComplexasCLSID.SubKeyCount + 1;
+                    pos = KeySimples.SubKeyCount + (KeyComplexasCLSID?.SubKeyCount ?? 0) + 1;
                     reg.AddRange(PesquisarRegistro(KeyComplexasTypLib, chaves, KeyComplexasTypLib, 0, 0, pos, total));
 
                     pos = 0;
