@@ -234,6 +234,8 @@ namespace Talledex.UAU.BoletoRegistroOnLine.Bancos.Caixa.ObjetoDeValor
 
         private DADOSINCLUI_BOLETO bAIXA_BOLETOField;
 
+        private DADOSINCLUI_BOLETO cONSULTA_BOLETOField;
+
         public DADOSCONTROLE_NEGOCIAL CONTROLE_NEGOCIAL
         {
             get
@@ -286,11 +288,11 @@ namespace Talledex.UAU.BoletoRegistroOnLine.Bancos.Caixa.ObjetoDeValor
         {
             get
             {
-                return this.bAIXA_BOLETOField;
+                return this.cONSULTA_BOLETOField;
             }
             set
             {
-                this.bAIXA_BOLETOField = value;
+                this.cONSULTA_BOLETOField = value;
             }
         }
     }
