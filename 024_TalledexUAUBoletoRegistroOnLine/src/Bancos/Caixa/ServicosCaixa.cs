@@ -126,7 +126,7 @@ namespace Talledex.UAU.BoletoRegistroOnLine.Bancos.Caixa
             titulo.NumeroDocumento = this.boletoGenerico.SeuNumero;
             titulo.DataVencimento = ConversoesBoleto.ToString(this.boletoGenerico.DataVencimento);
             titulo.Valor = ConversoesBoleto.ToString(this.boletoGenerico.ValorCobrado);
-            if (this.boletoGenerico.TipoOperacao == (int)Registros.Interface.EnTipoOperacao.EnviarReenviar)
+            if (this.boletoGenerico.TipoOperacao == (int)Registros.Interface.EnTipoOperacao.EnviarReenviar || this.boletoGenerico.TipoOperacao == (int)Registros.Interface.EnTipoOperacao.Inclusao)
             {
                 titulo.TipoEspecie = this.boletoGenerico.Especie;
             }
@@ -166,9 +166,9 @@ namespace Talledex.UAU.BoletoRegistroOnLine.Bancos.Caixa
             {
                 titulo.Pagador.AtribuirCpfCnpjNome(this.boletoGenerico.Pagador.CpfCnpj, this.boletoGenerico.Pagador.Nome);
             }
-            // The payer address is sent only when the after-due action is PROTESTAR. That branch
-            // reads Pagador without a null check, unlike the line above.
-            if (titulo.PosVencimento.Acao == "PROTESTAR")
+            // The payer address is sent only when the after-due action is PROTESTAR and there is
+            // a payer, as with the line above.
+            if (titulo.PosVencimento.Acao == "PROTESTAR" && this.boletoGenerico.Pagador != null)
             {
                 titulo.Pagador.Endereco.Logradouro = this.boletoGenerico.Pagador.Logradouro;
                 titulo.Pagador.Endereco.Bairro = this.boletoGenerico.Pagador.Bairro;
@@ -348,11 +348,14 @@ namespace Talledex.UAU.BoletoRegistroOnLine.Bancos.Caixa
             // no effect on the request.
             titulo.PagadorSpecified = false;
             titulo.Pagador.EnderecoSpecified = titulo.PosVencimento.Acao == "PROTESTAR"; 
-            titulo.Pagador.Endereco.Logradouro = this.boletoGenerico.Pagador.Logradouro; 
-            titulo.Pagador.Endereco.Bairro = this.boletoGenerico.Pagador.Bairro; 
-            titulo.Pagador.Endereco.Cep = this.boletoGenerico.Pagador.Cep; 
-            titulo.Pagador.Endereco.Cidade = this.boletoGenerico.Pagador.Cidade; 
-            titulo.Pagador.Endereco.Uf = this.boletoGenerico.Pagador.Uf;
+            if (this.boletoGenerico.Pagador != null)
+            {
+                titulo.Pagador.Endereco.Logradouro = this.boletoGenerico.Pagador.Logradouro;
+                titulo.Pagador.Endereco.Bairro = this.boletoGenerico.Pagador.Bairro;
+                titulo.Pagador.Endereco.Cep = this.boletoGenerico.Pagador.Cep;
+                titulo.Pagador.Endereco.Cidade = this.boletoGenerico.Pagador.Cidade;
+                titulo.Pagador.Endereco.Uf = this.boletoGenerico.Pagador.Uf;
+            }
             titulo.SacadorAvalistaSpecified = false;
             titulo.MultaSpecified = this.boletoGenerico.Multa.Valor != 0 || this.boletoGenerico.Multa.Percentual != 0;
             titulo.Multa.DataSpecified = this.boletoGenerico.Multa.Data != DateTime.MinValue; 
