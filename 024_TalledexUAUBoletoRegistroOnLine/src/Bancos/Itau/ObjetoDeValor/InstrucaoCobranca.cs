@@ -53,7 +53,7 @@ namespace Talledex.UAU.BoletoRegistroOnLine.Bancos.Itau.ObjetoDeValor
                 new InstrucaoCobranca("13", "Devolver após 40 dias do vencimento ", true),
                 new InstrucaoCobranca("14", "Devolver após 45 dias do vencimento ", true),
                 new InstrucaoCobranca("15", "Devolver após 50 dias do vencimento ", true),
-                new InstrucaoCobranca("16", "Devolver após 60 dias do vencimento ", true),
+                new InstrucaoCobranca("16", "Devolver após 55 dias do vencimento ", true),
                 new InstrucaoCobranca("17", "Devolver após 60 dias do vencimento ", true),
                 new InstrucaoCobranca("18", "Devolver após 90 dias do vencimento ", true),
                 new InstrucaoCobranca("19", "Não receber após 05 dias do vencimento ", true),
