@@ -211,9 +211,9 @@ namespace Talledex.UAU.BoletoRegistroOnLine.Bancos.Itau
                     boleto.recebimento_divergente.valor_minimo_recebimentoSpecified = boletoGenerico.RecebimentoDivergente.TipoValorPercentual == "V";
                     boleto.recebimento_divergente.valor_maximo_recebimento = boletoGenerico.RecebimentoDivergente.ValorMaximo.ToStringPadLeft(17, '0');
                     boleto.recebimento_divergente.valor_maximo_recebimentoSpecified = boletoGenerico.RecebimentoDivergente.TipoValorPercentual == "V";
-                    // The minimum percentage is filled from PercentualMaximo, so minimum and
-                    // maximum percentages are always sent equal.
-                    boleto.recebimento_divergente.percentual_minimo_recebimento = boletoGenerico.RecebimentoDivergente.PercentualMaximo.ToStringPadLeft(12, '0');
+                    // The minimum percentage is filled from PercentualMinimo and the maximum from
+                    // PercentualMaximo.
+                    boleto.recebimento_divergente.percentual_minimo_recebimento = boletoGenerico.RecebimentoDivergente.PercentualMinimo.ToStringPadLeft(12, '0');
                     boleto.recebimento_divergente.percentual_minimo_recebimentoSpecified = boletoGenerico.RecebimentoDivergente.TipoValorPercentual == "P";
                     boleto.recebimento_divergente.percentual_maximo_recebimento = boletoGenerico.RecebimentoDivergente.PercentualMaximo.ToStringPadLeft(12, '0');
                     boleto.recebimento_divergente.percentual_maximo_recebimentoSpecified = boletoGenerico.RecebimentoDivergente.TipoValorPercentual == "P";
@@ -347,9 +347,8 @@ namespace Talledex.UAU.BoletoRegistroOnLine.Bancos.Itau
                 else
                 {
                     instrucaoCobranca.codigo_instrucao_cobranca = RetornarInstrucao240V2(item.InstrucaoCobranca, item.TipoInstrucao);
-                    // These dia_util and quantidade_dias_apos_vencimento settings are overwritten
-                    // below whenever a code was found, and when none was found the instruction is
-                    // dropped, so they never reach the request.
+                    // These dia_util and quantidade_dias_apos_vencimento settings are kept below
+                    // whenever a code was found; when none was found the instruction is dropped.
                     if (item.TipoInstrucao == "PROTESTAR" && item.InstrucaoCobranca == "2")
                         instrucaoCobranca.dia_util = true;
                     if (item.TipoInstrucao == "PROTESTAR" && item.InstrucaoCobranca == "3")
@@ -359,8 +358,9 @@ namespace Talledex.UAU.BoletoRegistroOnLine.Bancos.Itau
                 // the send.
                 if (!string.IsNullOrEmpty(instrucaoCobranca.codigo_instrucao_cobranca))
                 {
-                    instrucaoCobranca.quantidade_dias_apos_vencimento = item.QuantidadeDias;
-                    instrucaoCobranca.dia_util = false;
+                    if (!(item.TipoInstrucao == "PROTESTAR" && item.InstrucaoCobranca == "3"))
+                        instrucaoCobranca.quantidade_dias_apos_vencimento = item.QuantidadeDias;
+                    instrucaoCobranca.dia_util = item.TipoInstrucao == "PROTESTAR" && item.InstrucaoCobranca == "2";
                     boletoV2.dado_boleto.instrucao_cobranca.Add(instrucaoCobranca);
                 }
             }
@@ -674,9 +674,11 @@ namespace Talledex.UAU.BoletoRegistroOnLine.Bancos.Itau
                 request.ClientCertificates.Add(certificado);
                 dataStream = request.GetRequestStream();
                 dataStream.Write(byteArray, 0, byteArray.Length);
-                StreamReader streamReader = new StreamReader(((HttpWebResponse)request.GetResponse()).GetResponseStream());
-
-                return JsonConvert.DeserializeObject<RetornoAutenticacao>(streamReader.ReadToEnd());
+                using (HttpWebResponse resposta = (HttpWebResponse)request.GetResponse())
+                using (StreamReader streamReader = new StreamReader(resposta.GetResponseStream()))
+                {
+                    return JsonConvert.DeserializeObject<RetornoAutenticacao>(streamReader.ReadToEnd());
+                }
             }
             catch (Exception ex)
             {
@@ -776,9 +778,8 @@ namespace Talledex.UAU.BoletoRegistroOnLine.Bancos.Itau
                     }
                     else
                     {
-                        // Checks for "campos" but then walks "detalhes", so a reply with "campos"
-                        // but no "detalhes" throws.
-                        if (((IDictionary<string, object>)retorno).ContainsKey("campos"))
+                        // Walks "detalhes" only when the reply carries that key.
+                        if (((IDictionary<string, object>)retorno).ContainsKey("detalhes"))
                         {
                             foreach (var detalhe in retorno.detalhes)
                             {
