@@ -17,11 +17,10 @@ namespace Talledex.UAU.BoletoRegistroOnLine.Bibliotecas
                 {
                     Indent = true
                 };
-                // GetDirectoryName takes the parent of caminho, so a path without a trailing
-                // separator only has its parent created.
-                if (!Directory.Exists(Path.GetDirectoryName(caminho)))
+                // The folder named by caminho is created along with any missing parents.
+                if (!Directory.Exists(caminho))
                 {
-                    Directory.CreateDirectory(Path.GetDirectoryName(caminho));
+                    Directory.CreateDirectory(caminho);
                 }
                 if (caminho.Substring(caminho.Length - 1) != "\\") caminho += "\\";
                 using (XmlWriter writer = XmlWriter.Create(caminho + nomeArquivo + ".xml", x))
@@ -40,9 +39,9 @@ namespace Talledex.UAU.BoletoRegistroOnLine.Bibliotecas
         {
             try
             {
-                if (!Directory.Exists(Path.GetDirectoryName(caminho)))
+                if (!Directory.Exists(caminho))
                 {
-                    Directory.CreateDirectory(Path.GetDirectoryName(caminho));
+                    Directory.CreateDirectory(caminho);
                 }
                 if (caminho.Substring(caminho.Length - 1) != "\\") caminho += "\\";
 
