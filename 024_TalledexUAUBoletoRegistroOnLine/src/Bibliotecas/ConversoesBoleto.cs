@@ -24,7 +24,7 @@ namespace Talledex.UAU.BoletoRegistroOnLine.Bibliotecas
         /// </summary>
         public static string ToStringPadLeft(this Double valor, int totalWidth, char paddingChar)
         {
-            return String.Format("{0:000}", String.Format("{0:0.00}", valor).Replace(",", "")).ToString().PadLeft(totalWidth, paddingChar);
+            return String.Format("{0:000}", String.Format("{0:0.00}", valor).Replace(",", "").Replace(".", "")).ToString().PadLeft(totalWidth, paddingChar);
         }
 
         public static string ToStringPadLeft(this string valor, int totalWidth, char paddingChar)
