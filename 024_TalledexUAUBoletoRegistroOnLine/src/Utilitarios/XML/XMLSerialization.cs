@@ -57,9 +57,12 @@ namespace Talledex.UAU.BoletoRegistroOnLine.Utilitarios.XML
                 {
                     k_xmlAttributes = new XmlAttributes();
                     k_xmlAttributes.XmlRoot = i_DadosObjeto.RootName;
-                    // The override is keyed by the runtime type, so two registered instances of
-                    // the same type would add the same type twice.
-                    xOver.Add(i_DadosObjeto.ClasseSerializavel.GetType(), k_xmlAttributes);
+                    // The override is keyed by the runtime type, so only the first registered
+                    // instance of a type is applied.
+                    if (xOver[i_DadosObjeto.ClasseSerializavel.GetType()] == null)
+                    {
+                        xOver.Add(i_DadosObjeto.ClasseSerializavel.GetType(), k_xmlAttributes);
+                    }
                 }
             }
         }
@@ -203,7 +206,7 @@ namespace Talledex.UAU.BoletoRegistroOnLine.Utilitarios.XML
                 Settings.Indent = false;
                 Settings.Encoding = EncodeArquivo;
 
-                using (XmlWriter file = XmlWriter.Create((System.IO.TextWriter)new StreamWriter(m_msOut), Settings))
+                using (XmlWriter file = XmlWriter.Create((System.IO.TextWriter)new StreamWriter(m_msOut, EncodeArquivo), Settings))
                 {
                     if (xNameSpace.Count > 0)
                     {
@@ -350,9 +353,9 @@ namespace Talledex.UAU.BoletoRegistroOnLine.Utilitarios.XML
                 }
 
                 document.PreserveWhitespace = true;
-                if ((_where.GetBuffer().Length > 0))
+                if ((_where.Length > 0))
                 {
-                    document.Load(new MemoryStream(_where.GetBuffer()));
+                    document.Load(new MemoryStream(_where.GetBuffer(), 0, (int)_where.Length));
                     return document.OuterXml;
                 }
                 else
