@@ -42,7 +42,7 @@ namespace Talledex.UAU.BoletoRegistroOnLine.Utilitarios.XML
                     m_oReaderSettings.Schemas.Add(strNameSpace[i], XmlReader.Create(ms));
                 }
 
-                using (XmlReader vReader = XmlReader.Create(mscer, m_oReaderSettings))
+                using (XmlReader vReader = XmlReader.Create(new StringReader(strArquivoXML), m_oReaderSettings))
                 {
                     // Reading to the end is what triggers validation; each problem raises
                     // ValidarXmlEvento.
