@@ -109,7 +109,7 @@ namespace Talledex.UAU.ChavePix
                     int CodigoPessoa = Pessoa.ObterCodigoPessoa(dados.cpfCnpj);
 
                     // Valida dados da chave.
-                    if (!ValidaChavePix(dados.chavePix, dados.tipoChavePix, out mensagemRetorno))
+                    if (!ValidaChavePix(dados.chavePix, dados.tipoChavePix, out mensagemRetorno, true))
                     {
                         Uow.Abort();
                         return false;
@@ -313,7 +313,7 @@ namespace Talledex.UAU.ChavePix
         /// <summary>
         /// Valida chave Pix
         /// </summary>
-        private bool ValidaChavePix(string chavePix, int tipoChavePix, out string mensagemRetorno)
+        private bool ValidaChavePix(string chavePix, int tipoChavePix, out string mensagemRetorno, bool novaChave = false)
         {
             // Types outside 1 to 4 skip every check and pass with an empty message.
             switch (tipoChavePix)
@@ -340,7 +340,7 @@ namespace Talledex.UAU.ChavePix
                     }
                     break;
                 case 4: // Chave aleatoria.
-                    if (!ValidaChaveAleatoria(chavePix))
+                    if (!ValidaChaveAleatoria(chavePix, novaChave))
                     {
                         mensagemRetorno = "Verifique se a CHAVE ALEATÓRIA foi informada corretamente. Ela é um código único, de 36 caracteres com letras e símbolos, gerado aleatoriamente pelo Banco Central e atrelado a uma única conta.";
                         return false;
@@ -429,12 +429,13 @@ namespace Talledex.UAU.ChavePix
         }
 
         /// <summary>
-        /// Valida chave aleatoria.
+        /// Valida chave aleatoria. A new key must have its 36 characters; a key already stored is still found,
+        /// updated and removed with the 1 to 36 characters accepted before.
         /// </summary>
-        private bool ValidaChaveAleatoria(string chaveAleatoria)
+        private bool ValidaChaveAleatoria(string chaveAleatoria, bool novaChave)
         {
             // código único, de 36 caracteres com letras e símbolos, gerado aleatoriamente pelo Banco Central e atrelado a uma única conta.
-            if (String.IsNullOrEmpty(chaveAleatoria) || chaveAleatoria.Length < 1 || chaveAleatoria.Length > 36)
+            if (String.IsNullOrEmpty(chaveAleatoria) || chaveAleatoria.Length < (novaChave ? 36 : 1) || chaveAleatoria.Length > 36)
                 return false;
 
             return true;
