@@ -80,9 +80,12 @@ namespace Talledex.UAU.Helpers.Extensoes
         /// <returns>Retornar a data annotation.</returns>
         public static T GetAttribute<T>(this Enum value) where T : Attribute
         {
-            // Indexing [0] directly throws IndexOutOfRangeException for a value not defined in the
-            // enum, for example (MyEnum)99, whose ToString is "99".
-            var attributes = value.GetType().GetMember(value.ToString())[0].GetCustomAttributes(typeof(T), false);
+            // A value not defined in the enum, for example (MyEnum)99, whose ToString is "99",
+            // finds no member and returns null.
+            var memInfo = value.GetType().GetMember(value.ToString());
+            if (memInfo.Length == 0)
+                return null;
+            var attributes = memInfo[0].GetCustomAttributes(typeof(T), false);
             if (attributes.Length == 0)
                 return null;
             return (T)attributes[0];
