@@ -108,9 +108,10 @@ namespace Talledex.UAU.Helpers.Extensoes {
                     // only detected once the server has been contacted.
                     throw new ArgumentException("O parâmetro emailMensagem não é do tipo MimeMessage.");
                 }
-                // On the success path the client is disconnected but never disposed; Dispose runs
-                // only in the catch.
+                // On the success path the client is disconnected and then disposed; on failure
+                // Dispose runs in the catch.
                 smtpClient.Disconnect(true);
+                smtpClient.Dispose();
             } catch (Exception ex) {
                 smtpClient.Dispose();
                 // Every failure, including the wrong-type ArgumentException, is rethrown as a
@@ -257,14 +258,14 @@ namespace Talledex.UAU.Helpers.Extensoes {
         /// <returns>Objeto MimePart contendo o anexo adicionado.</returns>
         /// <exception cref="ApplicationException">Lança exceção em caso de falha na operação</exception>
         public static object AddAnexoPath(string arquivo) {
-            // The stream opened below is owned by the MimePart and is not closed here; the file
-            // handle stays open until the stream is released.
+            // The file is read fully into memory below, so no file handle stays open after this
+            // method returns.
             try {
                 // Armazenar o nome do arquivo
                 string nomeArquivo = Path.GetFileName(arquivo);
 
                 // Abrir o arquivo para leitura em modo binário para anexá-lo
-                Stream file = File.OpenRead(arquivo);
+                Stream file = new MemoryStream(File.ReadAllBytes(arquivo));
 
                 var attachment = new MimePart("application", "octet-stream") {
                     Content = new MimeContent(file, ContentEncoding.Default),
@@ -437,8 +438,8 @@ namespace Talledex.UAU.Helpers.Extensoes {
 
             try {
 
-                // Suffixes shorter than three characters become pdf; the suffix is also used as
-                // the MIME subtype, for example application/pdf.
+                // Suffixes shorter than three characters become pdf; the MIME type is looked up
+                // from the suffix, for example application/pdf.
                 if (sufixo.Length < 3) {
                     sufixo = "pdf";
                 }
@@ -460,7 +461,7 @@ namespace Talledex.UAU.Helpers.Extensoes {
 
                         var stream = new MemoryStream(buffer);
 
-                        var attachment = new MimePart("application", sufixo) {
+                        var attachment = new MimePart(ContentType.Parse(MimeTypes.GetMimeType(nomeArquivo + "." + sufixo))) {
                             Content = new MimeContent(stream, ContentEncoding.Default),
                             ContentDisposition = new ContentDisposition(ContentDisposition.Attachment),
                             ContentTransferEncoding = ContentEncoding.Base64,
