@@ -35,8 +35,8 @@ namespace Talledex.UAU.Helpers.Extensoes
         /// <returns></returns>
         public static bool IsRelease(this Assembly value)
         {
-            // No DebuggableAttribute at all counts as release here, yet IsDebug also returns true
-            // in that case, so both can be true for the same assembly.
+            // No DebuggableAttribute at all counts as release here, and IsDebug returns false
+            // in that case, so both agree for the same assembly.
             var attributes = value.GetCustomAttributes(typeof(DebuggableAttribute), true);
             if (attributes == null || attributes.Length == 0)
                 return true;
@@ -56,7 +56,7 @@ namespace Talledex.UAU.Helpers.Extensoes
         {
             var attributes = value.GetCustomAttributes(typeof(DebuggableAttribute), true);
             if (attributes == null || attributes.Length == 0)
-                return true;
+                return false;
 
             var d = (DebuggableAttribute)attributes[0];
             // the code was compiled with the optimizer turned off
