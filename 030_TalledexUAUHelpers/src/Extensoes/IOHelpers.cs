@@ -232,10 +232,9 @@ namespace Talledex.UAU.Helpers.Extensoes
             if (string.IsNullOrEmpty(path) || string.IsNullOrWhiteSpace(path))
                 return null;
 
-            // Splits only on the platform separator; the trailing separator of "C:\a\" yields an
-            // empty last segment, which is the one removed.
-            var allPaths = path.Split(Path.DirectorySeparatorChar)
-                .Where(x => !string.IsNullOrEmpty(path.Trim())).ToList();
+            // Splits only on the platform separator; the trailing separator of "C:\a\" is trimmed
+            // first, so the last folder is the segment removed. A leading root or "\\" stays.
+            var allPaths = path.TrimEnd(Path.DirectorySeparatorChar).Split(Path.DirectorySeparatorChar).ToList();
 
             // A path with no separator has no parent and gives null.
             if (allPaths.Count == 1)
@@ -305,25 +304,7 @@ namespace Talledex.UAU.Helpers.Extensoes
             }
             catch (Exception ex)
             {
-                Win32Exception wEx = null;
-
-                try
-                {
-                    // The last Win32 error may belong to an earlier call rather than the read
-                    // failure. When it is 0 the message is the success text, replacing the real
-                    // exception.
-                    wEx = new Win32Exception(Marshal.GetLastWin32Error());
-                }
-                catch { }
-
-                if (wEx == null)
-                {
-                    occurrence = ex;
-                }
-                else
-                {
-                    occurrence = new Exception(wEx.Message);
-                }
+                occurrence = ex;
                 contents = null;
                 return false;
             }
