@@ -44,9 +44,9 @@ namespace Talledex.UAU.Helpers.Extensoes {
         public static double ArredN(double valor, int qtdeDecimais) {
             //calcula potencias de dez -> 10, 100, 1000, 10000,...
             double potencia = Math.Pow(10, qtdeDecimais);
-            //multiplica pela potência, agrega 0.5, obtém a parte inteira do resultado com Truncate
+            //multiplica pela potência, agrega 0.5, obtém a parte inteira do resultado com Floor
             //e depois divide pela potência e retorna
-            return Math.Truncate(valor * potencia + 0.5) / potencia;
+            return Math.Floor(valor * potencia + 0.5) / potencia;
         }
 
         /// <summary>
