@@ -87,8 +87,8 @@ namespace Talledex.UAU.Helpers.Extensoes {
                 // even when they would resolve.
                 throw new FileNotFoundException("O arquivo informado é inválido ou não é uma arquivo ou não existe no caminho informado. Arquivo: " + fullFileName);
             }
-            // EnableRaisingEvents is never set, so the Exited handler that disposes the process
-            // does not run.
+            // EnableRaisingEvents is set in NewNotepadProcess, so the Exited handler disposes the
+            // process.
             NewNotepadProcess(fullFileName).Start();
         }
 
@@ -111,6 +111,7 @@ namespace Talledex.UAU.Helpers.Extensoes {
             //Configurar o tipo do processo
             var processo = new Process();
             processo.StartInfo.FileName = "notepad.exe";
+            processo.EnableRaisingEvents = true;
             // The path is not quoted; a path with spaces reaches notepad as more than one
             // argument.
             processo.StartInfo.Arguments = $" {inputFileFullName}";
