@@ -22,9 +22,6 @@ namespace Talledex.UAU.Helpers.Extensoes {
         /// Faz uma comparação de todos os caracteres existentes em um parâmetro em GENERICO, e exibir o valor retornando como numero dentro do tipo escolhido.
         /// </summary>
         public static T StringClearToNumber<T>(this object value, int defaultValue = 0) {
-            // ToStringNumbers with the separator allowed does not keep only digits (see its
-            // pattern), so the text passed to ChangeType can still hold other characters and
-            // throw.
             String valueCleared = ((Object)value).ToStringNumbers(true);
             if (String.IsNullOrEmpty(valueCleared)) {
                 // An empty result falls back to defaultValue, which is converted to T; for example

@@ -46,10 +46,10 @@ namespace Talledex.UAU.Helpers.Extensoes
 			string regexPattern = String.Empty;
 
 			if (allowDecimalSeparator) {
-				// This pattern matches a non-digit followed by the separator, not one character,
-				// so with ',' the text "R$ 1,50" only loses " ," around it and the letters stay.
-				// The separator is not escaped for regex use.
-				regexPattern = String.Format(@"[^\d][{0}]", NumberHelpers.DecimalSeparator);
+				// This pattern matches any single character that is neither a digit nor the separator,
+				// so with ',' the text "R$ 1,50" becomes "1,50".
+				// The separator is escaped for regex use.
+				regexPattern = String.Format(@"[^\d{0}]", Regex.Escape(NumberHelpers.DecimalSeparator.ToString()));
 			} else {
 				regexPattern = @"[^\d]";
 			}
