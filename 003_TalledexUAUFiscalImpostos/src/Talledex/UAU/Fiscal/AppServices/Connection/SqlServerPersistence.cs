@@ -29,13 +29,13 @@ namespace Talledex.UAU.Fiscal.AppServices.Connection
             _connectionString = UAUADODBUtil.GetConnectionStringUAU(ref KeyUAUADODBUtil, true, false);
 
             // The string is split on ';' and only segments naming neither "provider" nor "OLE" are
-            // kept, because SqlConnection rejects OLE DB keywords. The check is case-sensitive, so
-            // "Provider=" with a capital P is kept.
+            // kept, because SqlConnection rejects OLE DB keywords. The "provider" check ignores case,
+            // so "Provider=" with a capital P is dropped too.
             string[] conexao = _connectionString.Split(';');
             List<string> validValues = new List<string>();
             Array.ForEach(conexao, (string item) =>
             {
-                if (!item.Contains("provider") && !item.Contains("OLE"))
+                if (item.IndexOf("provider", StringComparison.OrdinalIgnoreCase) < 0 && !item.Contains("OLE"))
                     validValues.Add(item);
             });
 
