@@ -247,7 +247,10 @@ namespace Talledex.UAU.Seguranca.Impersonate
                 // The password is encrypted only when it was decrypted earlier. Otherwise the
                 // stored ciphertext is saved as it is.
                 if (descriptografouSenha == true)
+                {
                     ConfigSenha.Valor_intc = EncriptografarSenha(ConfigSenha.Valor_intc);
+                    descriptografouSenha = false;
+                }
 
                 rep.AlterarImpersonate(Integracao, new IntegracaoConfigInfo[] { ConfigDominio, ConfigUsuario, ConfigSenha });
             }
