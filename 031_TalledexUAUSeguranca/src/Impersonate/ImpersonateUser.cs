@@ -221,6 +221,9 @@ namespace Talledex.UAU.Seguranca.Impersonate
 
                 if (tokenDuplicat != IntPtr.Zero)
                     CloseHandle(tokenDuplicat);
+
+                if (tempWindowsIdentity != null)
+                    tempWindowsIdentity.Dispose();
             }
         }
 
