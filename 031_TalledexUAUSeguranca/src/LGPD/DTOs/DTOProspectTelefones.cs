@@ -22,7 +22,7 @@ namespace Talledex.UAU.Seguranca.LGPD.DTOs
         [UAU.Common.Values(5, "5 - Bip")]
         [UAU.Common.Values(6, "6 - Telex")]
         [UAU.Common.Values(7, "7 - Outros")]
-        [UAU.Common.Values(0, "8 - Fone/Fax")]
+        [UAU.Common.Values(8, "8 - Fone/Fax")]
         public string Tipo_ptl { get; set; }
 
         /// <summary>
