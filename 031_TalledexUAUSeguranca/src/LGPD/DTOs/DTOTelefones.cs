@@ -19,7 +19,7 @@ namespace Talledex.UAU.Seguranca.LGPD.DTOs
         [Values(5, "5 - Bip")]
         [Values(6, "6 - Telex")]
         [Values(7, "7 - Outros")]
-        [Values(0, "8 - Fone/Fax")]
+        [Values(8, "8 - Fone/Fax")]
         public int Tipo_tel { get; set; }
     }
 }
