@@ -146,7 +146,7 @@ namespace Talledex.UAU.Seguranca.LGPD
             .AppendLine(string.Format("SELECT {0} AS Classificacao, ", (int)ClassificacaoLGPD.Cliente) + "Cliente_CVen AS [Codigo], " + string.Format("{0} AS [Tipo] FROM VendaClientes UNION ", (int)enTipoCadastro.Pessoa))
             .AppendLine(string.Format("SELECT {0} AS Classificacao, ", (int)ClassificacaoLGPD.Cliente) + "Cliente_Vrc AS [Codigo], " + string.Format("{0} AS [Tipo] FROM VendaRecClientes UNION ", (int)enTipoCadastro.Pessoa))
             .AppendLine(string.Format("SELECT {0} AS Classificacao, ", (int)ClassificacaoLGPD.Prospect) + "Num_ppt AS [Codigo], " + string.Format("{0} AS [Tipo] FROM Prospect UNION ", (int)enTipoCadastro.Prospect))
-            .AppendLine(string.Format("SELECT {0} AS Classificacao, ", (int)ClassificacaoLGPD.Prospect) + "NumProp_pcli AS [Codigo], " + string.Format("{0} AS [Tipo] FROM PropostaClientes ", (int)enTipoCadastro.Prospect))
+            .AppendLine(string.Format("SELECT {0} AS Classificacao, ", (int)ClassificacaoLGPD.Prospect) + "NumPptCliente_pcli AS [Codigo], " + string.Format("{0} AS [Tipo] FROM PropostaClientes ", (int)enTipoCadastro.Prospect))
             .AppendLine(") AS TabClassificacao ON TabPessoa.CodigoPessoa = TabClassificacao.Codigo")
             .AppendLine("AND TabClassificacao.Tipo = TabPessoa.Tipo");
 
@@ -172,7 +172,7 @@ namespace Talledex.UAU.Seguranca.LGPD
                 new DTOPesoClassificacao(3,1),
                 new DTOPesoClassificacao(3,2),
                 new DTOPesoClassificacao(4,4),
-                new DTOPesoClassificacao(5,2),
+                new DTOPesoClassificacao(5,1),
                 new DTOPesoClassificacao(5,4),
                 new DTOPesoClassificacao(6,2),
                 new DTOPesoClassificacao(6,4),
@@ -195,7 +195,6 @@ namespace Talledex.UAU.Seguranca.LGPD
                 new DTOPesoClassificacao(14,2),
                 new DTOPesoClassificacao(14,4),
                 new DTOPesoClassificacao(14,8),
-                new DTOPesoClassificacao(15,0),
                 new DTOPesoClassificacao(15,1),
                 new DTOPesoClassificacao(15,2),
                 new DTOPesoClassificacao(15,4),
