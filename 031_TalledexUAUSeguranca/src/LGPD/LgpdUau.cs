@@ -664,9 +664,9 @@ namespace Talledex.UAU.Seguranca.LGPD
             try
             {
                 //Criar caminho
-                if (!Directory.Exists(Path.GetDirectoryName(caminho)))
+                if (!Directory.Exists(caminho))
                 {
-                    Directory.CreateDirectory(Path.GetDirectoryName(caminho));
+                    Directory.CreateDirectory(caminho);
                 }
 
                 // Adds a backslash so the file lands inside the folder; "C:\dados" gives
