@@ -37,11 +37,12 @@ namespace Talledex.UAU.Seguranca.LGPD
         #region Métodos
 
         /// <summary>
-        /// Each Configurar call appends entries for one layout. Calling this again appends
-        /// duplicates, because _mapaFiscal is never cleared.
+        /// Each Configurar call appends entries for one layout. _mapaFiscal is cleared first,
+        /// so calling this again rebuilds the map without duplicates.
         /// </summary>
         private void ConfigurarManutencao()
         {
+            _mapaFiscal.Clear();
             ConfiguracaoClassificacao.ConfigurareSocial(_mapaFiscal);
             ConfiguracaoClassificacao.ConfigurarRAIS(_mapaFiscal);
             ConfiguracaoClassificacao.ConfigurarDIMOB(_mapaFiscal);
