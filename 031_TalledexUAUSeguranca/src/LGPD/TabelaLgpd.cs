@@ -241,11 +241,11 @@ namespace Talledex.UAU.Seguranca.LGPD
                 };
                 var teste = this.Tabela.Rows.Cast<DataRow>().Where(x => BuscarItem(x));
 
-                // A key with no row in the loaded Tabela ends the whole method, not only this key.
-                // Keys later in the list are left unchanged.
+                // A key with no row in the loaded Tabela is skipped, and the method moves on to the
+                // next key.
                 if (teste is null || teste.Count() is 0)
                 {
-                    return;
+                    continue;
                 }
                 // CopyToDataTable rebuilds the matched rows only to count them. At this point at
                 // least one row matched, so an exception means the key fields from
@@ -271,10 +271,9 @@ namespace Talledex.UAU.Seguranca.LGPD
                     bool temNaLista = false;
                     foreach (Parameter par in parametros)
                     {
-                        // Contains is a substring test on the parameter name, such as "@Cod_cli".
-                        // A key whose name is part of an updated column's name is taken as already
-                        // present, and no WHERE parameter is added for it.
-                        if (par.Name.Contains(key))
+                        // The parameter name, such as "@Cod_cli", is compared with the "@" stripped,
+                        // so only a key that is itself an updated column is taken as already present.
+                        if (par.Name.Replace("@", "") == key)
                         {
                             temNaLista = true;
                         }
@@ -331,7 +330,7 @@ namespace Talledex.UAU.Seguranca.LGPD
 
                 if (teste is null || teste.Count() is 0)
                 {
-                    return;
+                    continue;
                 }
                 if (teste.CopyToDataTable().Rows.Count > 1)
                 {
@@ -356,7 +355,7 @@ namespace Talledex.UAU.Seguranca.LGPD
                     bool temNaLista = false;
                     foreach (Parameter par in parametros)
                     {
-                        if (par.Name.Contains(key))
+                        if (par.Name.Replace("@", "") == key)
                         {
                             temNaLista = true;
                         }
