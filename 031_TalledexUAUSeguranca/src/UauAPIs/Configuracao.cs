@@ -336,7 +336,14 @@ namespace Talledex.UAU.Seguranca.UauAPIs
 			else if ((int)response.StatusCode == 401 || (int)response.StatusCode == 500)
 			{
 				resultado.Sucesso = false;
-				var erroResposta = this.JsonDeserializar<ResponseHandler>(response.Resposta);
+				ResponseHandler erroResposta = null;
+				try
+				{
+					erroResposta = this.JsonDeserializar<ResponseHandler>(response.Resposta);
+				}
+				catch
+				{
+				}
 				if (erroResposta != null)
 				{
 					resultado.Mensagem = erroResposta.Descricao + Environment.NewLine + erroResposta.Mensagem;
