@@ -85,9 +85,9 @@ namespace Talledex.UAU.AppService.Core.AppInicialize
       {
         var row = tabela.NewRow();
 
-        // The properties of one row are filled in parallel. The row is added to the table only
+        // The properties of one row are filled one after another. The row is added to the table only
         // after all of them have finished.
-        Parallel.ForEach(propriedades, col => 
+        foreach (var col in propriedades)
         {
           if (!removeFields.Contains(col.Name.ToLower()))
           {
@@ -102,7 +102,7 @@ namespace Talledex.UAU.AppService.Core.AppInicialize
               row[col.Name] = value;
             }
           }
-        });
+        }
         
         tabela.Rows.Add(row);
       }
