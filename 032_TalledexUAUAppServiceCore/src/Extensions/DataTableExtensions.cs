@@ -25,6 +25,9 @@ namespace Talledex.UAU.AppService.Core.Extensions
         /// <returns>Lista com o tipo selecionado.</returns>
         public static List<T> ToList<T>(this DataTable dataTable) where T : class
                 {
+                    Dictionary<String, PropertyInfo> mapa;
+                    lock (types)
+                    {
                     if (!types.ContainsKey(typeof(T)))
                     {
                         // The key is the Column attribute name when present, otherwise the
@@ -33,7 +36,7 @@ namespace Talledex.UAU.AppService.Core.Extensions
                         types.Add(typeof(T), typeof(T).GetProperties().ToDictionary(x =>
                         {
                             var column = x.GetCustomAttribute(typeof(ColumnAttribute)) as ColumnAttribute;
-                            if (column != null)
+                            if (column != null && column.Name != null)
                             {
         return column.Name;
                 }
@@ -42,13 +45,16 @@ namespace Talledex.UAU.AppService.Core.Extensions
             }, x => x));
         }
 
+        mapa = types[typeof(T)];
+        }
+
         var resultados = new List<T>();
 
         var colunas = dataTable.Columns.Cast<DataColumn>();
 
         // The join is an exact, case-sensitive match on column name. Unmatched columns and
         // unmatched properties are ignored.
-        var propriedades = from prop in types[typeof(T)]
+        var propriedades = from prop in mapa
                            join column in colunas on prop.Key equals column.ColumnName
                            select new
                            {
