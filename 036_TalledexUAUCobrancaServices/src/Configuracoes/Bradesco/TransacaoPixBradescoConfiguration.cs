@@ -140,11 +140,12 @@ namespace Talledex.UAU.Cobranca.Services.Configuracoes.Bradesco
         {
             log.Chave_ev = $"Empresa {padrao.Parametro.Empresa_Ppc} Banco: {padrao.Parametro.Banco_Ppc} Conta: {padrao.Parametro.Conta_Ppc} Chave: {padrao.Parametro.Chave_Ppc}";
             log.Objeto_ev = "Resposta" + nomeBanco;
-            // Stores only the date here. The time goes in Hora_ev, which reads the clock again
-            // separately.
-            log.Data_ev = new DateTime(DateTime.Now.Year, DateTime.Now.Month, DateTime.Now.Day);
+            // Stores only the date here. The time goes in Hora_ev, taken from the same clock
+            // read.
+            DateTime agora = DateTime.Now;
+            log.Data_ev = new DateTime(agora.Year, agora.Month, agora.Day);
 
-            log.Hora_ev = DateTime.Now;
+            log.Hora_ev = agora;
 
             log.Evento_ev = evento.TratarDescricao();
             log.Origem_ev = origem.TratarDescricao();
