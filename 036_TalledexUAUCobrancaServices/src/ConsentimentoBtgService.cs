@@ -48,7 +48,7 @@ namespace Talledex.UAU.Cobranca.Services
 			resultado.Status = (int) response.StatusCode;
 			resultado.Sucesso = true;
 
-			if (resultado.Status > 299)
+			if (resultado.Status == 0 || resultado.Status > 299)
 			{
 				resultado.Sucesso = false;
 			}
