@@ -38,6 +38,7 @@ namespace Talledex.UAU.Cobranca.Services.Dados
 			var _transaction = TransactionMgr.ThreadTransactionMgr();
 			try
 			{
+				resultado = new ResultadoIntermediarioDigital();
 				resultado.Sucesso = true;
 				_transaction.BeginTransaction();
 
