@@ -129,7 +129,7 @@ namespace Talledex.UAU.Cobranca.Services.Dados
               .AppendLine("WITH Base AS (")
               .AppendLine("  SELECT")
               .AppendLine("      Emp.Valor_cfg,")
-              .AppendLine("      ROW_NUMBER() OVER (ORDER BY CodEmp_cfg) AS rn")
+              .AppendLine("      ROW_NUMBER() OVER (ORDER BY LEN(Emp.Configuracao_cfg), Emp.Configuracao_cfg) AS rn")
               .AppendLine("  FROM ConfigEmpresas AS Emp")
               .AppendLine("  WHERE Emp.Configuracao_cfg LIKE '%WInstBanespaDigital%'")
               .AppendLine($"    AND Emp.CodEmp_cfg = {empresa}")
@@ -176,7 +176,7 @@ namespace Talledex.UAU.Cobranca.Services.Dados
             ListDictionary parametros = null;
             var linhasAfetadas = 0;
             dEntity.ExecuteSql(sql, ref parametros, UAUADODB.CommandTypeEnum.adCmdText, ref linhasAfetadas);
-            return true;
+            return linhasAfetadas > 0;
         }
 
         public bool ExcluirWorkspaceConvenio(string convenio, int empresa, int banco, string conta, string agencia)
