@@ -116,9 +116,9 @@ namespace Talledex.UAU.Cobranca.Services.Dominios.Bancario.Bancos.BTG
                 }
                 return false;
             }
-            catch (Exception)
+            catch (Exception ex)
             {
-                throw new NullReferenceException("Não foi possível encontrar as credenciais do aplicativo BTG Pactual. Por favor, executar o assistente de atualização, para obtê-lo.");
+                throw new NullReferenceException("Não foi possível encontrar as credenciais do aplicativo BTG Pactual. Por favor, executar o assistente de atualização, para obtê-lo.", ex);
             }
             finally
             {
@@ -226,8 +226,9 @@ namespace Talledex.UAU.Cobranca.Services.Dominios.Bancario.Bancos.BTG
                 Uri url = new Uri(RootUrl, Constantes.URL_Access_Token);
 
 
-                var client = new HttpClient();
-                var request = new HttpRequestMessage(HttpMethod.Post, url.AbsoluteUri);
+                using (var client = new HttpClient())
+                using (var request = new HttpRequestMessage(HttpMethod.Post, url.AbsoluteUri))
+                {
 
                 request.Headers.Add("Authorization", "Basic " + config.Credentials);
 
@@ -243,6 +244,7 @@ namespace Talledex.UAU.Cobranca.Services.Dominios.Bancario.Bancos.BTG
                 var response = client.SendAsync(request);
                 response.Result.EnsureSuccessStatusCode();
                 return await response.Result.Content.ReadAsStringAsync();
+                }
             }
             catch (Exception e)
             {
@@ -260,8 +262,9 @@ namespace Talledex.UAU.Cobranca.Services.Dominios.Bancario.Bancos.BTG
                 Uri RootUrl = new Uri(Constantes.UrlBancoIntegracao(AmbienteProducao ? (byte)0 : (byte)1));
                 Uri url = new Uri(RootUrl, Constantes.URL_Access_Token);
 
-                var client = new HttpClient();
-                var request = new HttpRequestMessage(HttpMethod.Post, url.AbsoluteUri);
+                using (var client = new HttpClient())
+                using (var request = new HttpRequestMessage(HttpMethod.Post, url.AbsoluteUri))
+                {
 
                 request.Headers.Add("Authorization", "Basic " + config.Credentials);
 
@@ -279,6 +282,7 @@ namespace Talledex.UAU.Cobranca.Services.Dominios.Bancario.Bancos.BTG
                 var response = client.SendAsync(request);
                 response.Result.EnsureSuccessStatusCode();
                 return await response.Result.Content.ReadAsStringAsync();
+                }
             }
             catch (Exception e)
             {
