@@ -12,6 +12,7 @@ namespace Talledex.UAU.Cobranca.Services.Dominios.Bancario.Bancos.BTG
 	public class BTGPactualConfig : IBancosConsentimentoConfig
 	{
 		private IIntegracaoConfig valuePadraoCobranca;
+		[JsonProperty("Expiracao")]
 		private long valueExpiracao;
 
 		/// <summary>
@@ -149,6 +150,7 @@ namespace Talledex.UAU.Cobranca.Services.Dominios.Bancario.Bancos.BTG
 		/// ticks at 10,000,000 per second. For example, 3600 is stored as 36,000,000,000. Larger
 		/// values are kept as ticks.
 		/// </summary>
+		[JsonIgnore]
 		public long Expiracao
 		{
 			get => valueExpiracao;
