@@ -161,7 +161,7 @@ namespace Talledex.UAU.Cobranca.Services.Dominios.Bancario
       var itemIntegracao = BancosIntegracao.Where(x => x.Numero == NumBanco).FirstOrDefault();
       // The environment flag is set on the shared integration instance, so it stays in effect for
       // later calls on this object until another call sets it again.
-      itemIntegracao.AmbienteProducao = ambienteProducao;
+      if (itemIntegracao != null) itemIntegracao.AmbienteProducao = ambienteProducao;
 
       // Only bank 208 is handled; any other number leaves the result as false with no message.
       switch (NumBanco)
@@ -202,7 +202,7 @@ namespace Talledex.UAU.Cobranca.Services.Dominios.Bancario
       var ret = ResultValueEx.NewResultValue<bool>();
       ret.AddResultValid(false);
       var itemIntegracao = BancosIntegracao.Where(x => x.Numero == NumBanco).FirstOrDefault();
-      itemIntegracao.AmbienteProducao = ambienteProducao;
+      if (itemIntegracao != null) itemIntegracao.AmbienteProducao = ambienteProducao;
 
       switch (NumBanco)
       {
