@@ -143,10 +143,8 @@ namespace Talledex.UAU.Cobranca.Services.Fabricas
             requestQrCode.AddParameter("application/json", "", ParameterType.RequestBody);
 
             var tmpUrlRegistroCob = _padraoCobranca.ApisCobranca.Where(x => x.NomeRequisicao_Pac == "GET_COBV_QRCODE").FirstOrDefault().UrlAPI_Pac;
-            // The placeholder is removed and "/qrcode/" plus the TxId appended, for example
-            // "…/cobv/{txid}" becomes "…/cobv//qrcode/ABC123".
-            tmpUrlRegistroCob = tmpUrlRegistroCob.Replace("{txid}", "");
-            tmpUrlRegistroCob += "/qrcode/" + _consulta.TxId;
+            // The placeholder is filled with the TxId, as in the registration QR code request.
+            tmpUrlRegistroCob = tmpUrlRegistroCob.Replace("{txid}", _consulta.TxId);
 
             _resultadoWeb = EnviarRequisicao(requestQrCode, tmpUrlRegistroCob, _padraoCobranca.Parametro.Ambiente_Ppc);
 
@@ -248,6 +246,10 @@ namespace Talledex.UAU.Cobranca.Services.Fabricas
 
                     retorno.Add(retornoPix);
                 }
+            }
+            else
+            {
+                retorno.Add(retornoConsulta);
             }
 
             return retorno;
@@ -366,7 +368,7 @@ namespace Talledex.UAU.Cobranca.Services.Fabricas
 
             // When the bank returns field details, the message is reduced to the detail for the
             // "webhookUrl" field.
-            if (resultConsulta != null)
+            if (resultConsulta != null && resultConsulta.campos != null && resultConsulta.campos.Any(campo => campo.campo == "webhookUrl"))
             {
                 resultBanco.Mensagens.Clear();
                 resultBanco.Mensagens.AppendLine(resultConsulta.campos.Where(campo => campo.campo == "webhookUrl").FirstOrDefault().mensagem);
@@ -425,6 +427,14 @@ namespace Talledex.UAU.Cobranca.Services.Fabricas
                 RespostaAbcTxID resultPix = JsonConvert.DeserializeObject<RespostaAbcTxID>(retorno.Mensagens.ToString());
 
                 _transacao = _repository.ObterPorId(resultPix.txid);
+
+                if (_transacao == null)
+                {
+                    retorno.Sucesso = false;
+                    retorno.Mensagens.AppendLine("TXID " + resultPix.txid + " não localizado.");
+                    retorno.NotificacaoDeErros.AppendLine("TXID " + resultPix.txid + " não localizado.");
+                    return retorno;
+                }
 
                 // The raw bank response is stored on the record before mapping, so it is kept even
                 // if processing fails.
@@ -501,7 +511,11 @@ namespace Talledex.UAU.Cobranca.Services.Fabricas
             try
             {
                 _padraoCobranca = new PadraoCobranca(_dtoPix.CodigoEmpresa, _codigoBanco, _dtoPix.CodigoPadraoCobranca);
-                SetarDadosAutenticacao();
+                IResultado resultadoDados = SetarDadosAutenticacao();
+                if (!resultadoDados.Sucesso)
+                {
+                    throw new Exception(resultadoDados.Mensagens.ToString());
+                }
             }
             catch (Exception)
             {
@@ -692,9 +706,15 @@ namespace Talledex.UAU.Cobranca.Services.Fabricas
                 request.AddParameter("client_secret", ClientSecret);
                 request.AddParameter("scope", RetornaScope());
 
-                // Only the response body is deserialized; an error status whose body does not
-                // parse as a token leaves fields at their defaults rather than throwing here.
-                return JsonConvert.DeserializeObject<Autenticacao>(client.Execute(request).Content);
+                // An error status is thrown with the body as detail; otherwise only the response
+                // body is deserialized.
+                var response = client.Execute(request);
+                if ((int)response.StatusCode > 299)
+                {
+                    throw new Exception(response.Content);
+                }
+
+                return JsonConvert.DeserializeObject<Autenticacao>(response.Content);
             }
             catch (Exception exception)
             {
@@ -964,8 +984,8 @@ namespace Talledex.UAU.Cobranca.Services.Fabricas
                         result.Sucesso = false;
                         result.Mensagens.AppendLine("Ocorreu uma falha no servidor Pix do Banco ABC: ");
                         result.Mensagens.AppendLine(string.Format("Erro ao consultar o registro por TxId: {0} - {1}. Banco ABC.",
-                           _resultadoWeb.StatusCode,
-                           EnHttpCode.GetStatusCode(_resultadoWeb.StatusCode).Descricao));
+                           consultarPixQrCode.StatusCode,
+                           EnHttpCode.GetStatusCode(consultarPixQrCode.StatusCode).Descricao));
 
                         result.Mensagens.AppendLine(" ");
                         result.Mensagens.AppendLine("Requisição feita à API de Cobranças PIX do banco: ");
