@@ -226,14 +226,12 @@ namespace Talledex.UAU.Cobranca.Services.Fabricas
             catch (Exception e) 
             {
                 // Sucesso true in the catch means the request succeeded and a later step threw,
-                // such as deserialization or the repository. The body is read again as an error to
-                // report its status and message.
+                // such as deserialization or the repository. The exception message is reported.
                 if (resultadoIntermediarioDto.Sucesso)
                 {
-                    var respostaInconsistencia = JsonConvert.DeserializeObject<RespostaPJBankRegistroInconsistencia>(_resultadoWeb.Texto);
                     resultadoIntermediarioDto.Mensagens.AppendLine("Exceção: Verifique se todos os parâmetros foram informados para o padrão de cobrança e empresa utilizados.");
                     resultadoIntermediarioDto.Mensagens.AppendLine("Erro retornando pelo intermediário digital: ");
-                    resultadoIntermediarioDto.Mensagens.AppendLine("Código status : " + respostaInconsistencia.status + " mensagem: " + respostaInconsistencia.msg);
+                    resultadoIntermediarioDto.Mensagens.AppendLine(e.Message);
                 }
                 else
                 {
@@ -320,14 +318,12 @@ namespace Talledex.UAU.Cobranca.Services.Fabricas
             catch (Exception e)
             {
                 // Sucesso true here means the HTTP call worked and a later step threw, for example
-                // while decoding or writing the file. The body is then read again as an error
-                // response.
+                // while decoding or writing the file. The exception message is then reported.
                 if (resultadoIntermediarioDto.Sucesso)
                 {
-                    var respostaInconsistencia = JsonConvert.DeserializeObject<RespostaPJBankRegistroInconsistencia>(_resultadoWeb.Texto);
                     resultadoIntermediarioDto.Mensagens.AppendLine("Exceção: Verifique se todos os parâmetros foram informados para o padrão de cobrança e empresa utilizados.");
                     resultadoIntermediarioDto.Mensagens.AppendLine("Erro retornando pelo intermediário digital: ");
-                    resultadoIntermediarioDto.Mensagens.AppendLine("Código status : " + respostaInconsistencia.status + " mensagem: " + respostaInconsistencia.msg);
+                    resultadoIntermediarioDto.Mensagens.AppendLine(e.Message);
                 }
                 else
                 {
@@ -336,9 +332,16 @@ namespace Talledex.UAU.Cobranca.Services.Fabricas
                     resultadoIntermediarioDto.Mensagens.AppendLine(e.Message);
                 }
                 resultadoIntermediarioDto.Sucesso = false;
+                foreach (var idcan in idCancelamentos)
+                {
+                    if (!resultado.Sucesso.ContainsKey(idcan))
+                    {
+                        resultado.Falha[idcan] = resultadoIntermediarioDto.Mensagens.ToString();
+                    }
+                }
 
-                // Only the dictionaries filled before the exception are returned. The messages
-                // gathered in resultadoIntermediarioDto stay inside this method.
+                // Ids not already in Sucesso are returned in Falha with the messages gathered
+                // in resultadoIntermediarioDto.
                 return resultado;
             }
             
@@ -752,10 +755,9 @@ namespace Talledex.UAU.Cobranca.Services.Fabricas
             {
                 if (resultadoIntermediarioDto.Sucesso)
                 {
-                    var respostaInconsistencia = JsonConvert.DeserializeObject<RespostaPJBankRegistroInconsistencia>(_resultadoWeb.Texto);
                     resultadoIntermediarioDto.Mensagens.AppendLine("Exceção: Verifique se todos os parâmetros foram informados para o padrão de cobrança e empresa utilizados.");
                     resultadoIntermediarioDto.Mensagens.AppendLine("Erro retornando pelo intermediário digital: ");
-                    resultadoIntermediarioDto.Mensagens.AppendLine("Código status : " + respostaInconsistencia.status + " mensagem: " + respostaInconsistencia.msg);
+                    resultadoIntermediarioDto.Mensagens.AppendLine(e.Message);
                 }
                 else
                 {
@@ -804,11 +806,12 @@ namespace Talledex.UAU.Cobranca.Services.Fabricas
                 string urlBoletos = url + "/recebimentos/" + credencialId + "/transacoes?data_inicio=" + dataInicial + "&data_fim=" + dataFinal + pago + "&pagina=";
                 int pagina = 1;
                 int qtdeRegistro = 0;
-                // Paging stops at the first page that returns an empty list. For example, if pages
-                // 1 and 2 return 50 records each and page 3 returns none, three requests are made
-                // and 100 records are returned.
+                // Paging stops at the first page that returns an empty list or fails. For example,
+                // if pages 1 and 2 return 50 records each and page 3 returns none, three requests
+                // are made and 100 records are returned.
                 do
                 {
+                    qtdeRegistro = 0;
                     _resultadoWeb = _requestHttp.EnviarJson(requestHttp, urlBoletos + pagina.ToString(), SecurityProtocolType.Tls12);
                     // The same resultadoIntermediarioDto is reused for every page, so each call
                     // overwrites the previous page's status.
