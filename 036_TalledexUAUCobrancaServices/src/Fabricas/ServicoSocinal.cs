@@ -13,6 +13,7 @@ using Newtonsoft.Json;
 using RestSharp;
 using System;
 using System.Collections.Generic;
+using System.Globalization;
 using System.Net;
 using Dominio =Talledex.UAU.Cobrancas.Services.Dominios;
 
@@ -284,7 +285,7 @@ namespace Talledex.UAU.Cobranca.Services.Fabricas
                 System.Net.ServicePointManager.Expect100Continue = true;
                 System.Net.ServicePointManager.SecurityProtocol = SecurityProtocolType.Tls12;
                 IResultadoBoletoDigital resultadoMensagem = new ResultadoBoletoDigital();
-                var client = new RestClient(InfoAutenticacao.UrlAutenticacao+ "/cobranca/boletos");
+                var client = new RestClient(InfoAutenticacao.UrlAutenticacao+ "cobranca/boletos");
                 // A timeout of -1 makes RestSharp wait for the response with no time limit.
                 client.Timeout = -1;
                 var request = new RestRequest(Method.POST);
@@ -371,9 +372,8 @@ namespace Talledex.UAU.Cobranca.Services.Fabricas
 
                     RestRequest request = new RestRequest(Method.GET);
                     request.AddHeader("Authorization", "Bearer " + InfoAutenticacao.AccessToken);
-                    // The date is inserted with DateTime's default ToString, so its format follows
-                    // the current culture.
-                    string strUrl = $"{InfoAutenticacao.UrlAutenticacao}cobranca/pagamentos?conta={conta}&movimentacao={movimentacao}&page=";
+                    // The date is inserted as yyyy-MM-dd, independent of the current culture.
+                    string strUrl = $"{InfoAutenticacao.UrlAutenticacao}cobranca/pagamentos?conta={conta}&movimentacao={movimentacao.ToString("yyyy-MM-dd", CultureInfo.InvariantCulture)}&page=";
                     // Paging always starts at 1, whatever value the caller passes in.
                     page = 1;
                     int quant = 0;
