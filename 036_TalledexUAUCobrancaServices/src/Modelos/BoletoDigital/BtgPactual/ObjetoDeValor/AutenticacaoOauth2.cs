@@ -12,8 +12,8 @@ namespace Talledex.UAU.Cobranca.Services.Modelos.BoletoDigital.BtgPactual.Objeto
 public class AutenticacaoOauth2
 {
     /// <summary>
-    /// The redirect and scope values are appended to this endpoint without URL encoding, so any
-    /// reserved characters in clientId or redirectUri pass into the query unchanged.
+    /// The clientId and redirectUri values are URL encoded before being appended to this endpoint;
+    /// the scope value is appended as is.
     /// </summary>
     private const string AuthorizationEndpoint = "https://id.btgpactual.com/oauth2/authorize";
 
@@ -42,7 +42,7 @@ public class AutenticacaoOauth2
     {
         // The "+" signs in the scope are decoded as spaces, giving the list apps, email, openid,
         // profile and webhooks.
-        var authRequest = $"{AuthorizationEndpoint}?client_id={clientId}&response_type=code&redirect_uri={redirectUri}&scope=apps+email+openid+profile+webhooks";
+        var authRequest = $"{AuthorizationEndpoint}?client_id={Uri.EscapeDataString(clientId)}&response_type=code&redirect_uri={Uri.EscapeDataString(redirectUri)}&scope=apps+email+openid+profile+webhooks";
         // UseShellExecute lets the OS open the URL with its registered handler. Without it,
         // Process.Start would try to run the URL as an executable.
         Process.Start(new ProcessStartInfo(authRequest) { UseShellExecute = true });
