@@ -47,6 +47,7 @@ public class GerenciarAccessToken
         // to every later request made with this client.
         httpClient.DefaultRequestHeaders.Authorization = new AuthenticationHeaderValue("Basic", base64Credenciais);
         var response = await httpClient.PostAsync(TokenEndpoint, new FormUrlEncodedContent(parametros));
+        response.EnsureSuccessStatusCode();
         var responseString = await response.Content.ReadAsStringAsync();
         // Parses the reply dynamically. If "access_token" is absent, the indexer yields null and
         // the string cast returns null instead of throwing.
