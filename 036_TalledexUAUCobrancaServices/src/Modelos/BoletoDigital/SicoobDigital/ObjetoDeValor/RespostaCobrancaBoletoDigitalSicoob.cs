@@ -18,6 +18,7 @@ namespace Talledex.UAU.Cobranca.Services.Modelos.BoletoDigital.SicoobDigital.Obj
         public DateTime dataVencimentoTitulo { get; set; }
         public int idTipoOpFinanceira { get; set; }
         public int MyPromodalidadeperty { get; set; }
+        public int modalidade { get { return MyPromodalidadeperty; } set { MyPromodalidadeperty = value; } }
         public int numeroAgenciaRecebedora { get; set; }
         public int numeroBancoRecebedor { get; set; }
         public int numeroCliente { get; set; }
