@@ -1,7 +1,7 @@
 namespace Talledex.UAU.Cobranca.Services.Modelos.PIX.Bradesco.ObjetoDeValor
 {
     /// <summary>
-    /// Payer data for a charge; the validity check expects both document numbers present.
+    /// Payer data for a charge; the validity check expects one of the document numbers with its full length.
     /// </summary>
     public class Pagador
     {
@@ -11,10 +11,8 @@ namespace Talledex.UAU.Cobranca.Services.Modelos.PIX.Bradesco.ObjetoDeValor
 
         public bool IsValido()
         {
-            // Both cpf and cnpj must have exact lengths, 11 and 14, so a payer with only one of
-            // them never passes; null throws.
-            if (this.cpf.Length != 11) return false;
-            if (this.cnpj.Length != 14) return false;
+            // Either cpf of exactly 11 or cnpj of exactly 14 is enough.
+            if (this.cpf?.Length != 11 && this.cnpj?.Length != 14) return false;
             if (this.nome.Length > 200) return false;
 
             return true;
