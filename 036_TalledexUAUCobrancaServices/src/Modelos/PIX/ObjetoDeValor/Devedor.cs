@@ -6,15 +6,12 @@ namespace Talledex.UAU.Cobranca.Services.Modelos.PIX.ObjetoDeValor
         public string nome { get; set; }
         public string cnpj { get; set; }
         /// <summary>
-        /// Needs cpf of exactly 11 and cnpj of exactly 14 together, and nome at most 200; null
+        /// Needs cpf of exactly 11 or cnpj of exactly 14, and nome at most 200; a null nome
         /// throws.
         /// </summary>
         public bool IsValido()
         {
-            if (this.cpf.Length != 11)
-                return false;
-
-            if (this.cnpj.Length != 14)
+            if (this.cpf?.Length != 11 && this.cnpj?.Length != 14)
                 return false;
 
             if (this.nome.Length > 200)
