@@ -396,7 +396,7 @@ namespace Talledex.UAU.Cobranca.Services.Servicos.BoletoDigital.BIB
 
                 resultadoHttp.StatusCode   = (int)response.StatusCode;
 
-                if (resultado.Sucesso)
+                if (response.IsSuccessful)
                 {
                     RespostaBIBEmissaoCobranca objetivo = new RespostaBIBEmissaoCobranca();
                     objetivo = JsonConvert.DeserializeObject<RespostaBIBEmissaoCobranca>(response.Content.ToString());
