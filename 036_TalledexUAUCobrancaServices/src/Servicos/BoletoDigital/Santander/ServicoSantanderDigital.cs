@@ -57,9 +57,9 @@ namespace Talledex.UAU.Cobranca.Services.Servicos.BoletoDigital.Santander
             try
             {
                 AutenticacaoSantanderDigital token = ObterToken(InfoAutenticacao.UrlAutenticacao + "/auth/oauth/v2/token", InfoAutenticacao.ClientId, InfoAutenticacao.ClientSecret);
-                // The expires_in value is read as seconds since the Unix epoch and stored as local
-                // time. It is not added to the current time.
-                InfoAutenticacao.DataHoraAutenticacao = DateTimeOffset.FromUnixTimeSeconds(token.expires_in).DateTime.ToLocalTime();
+                // The expires_in value is a lifetime in seconds and is added to the current local
+                // time.
+                InfoAutenticacao.DataHoraAutenticacao = DateTime.Now.AddSeconds(token.expires_in);
                 InfoAutenticacao.AccessToken = token.access_token;
 
             }
@@ -289,7 +289,7 @@ namespace Talledex.UAU.Cobranca.Services.Servicos.BoletoDigital.Santander
 
         /// <summary>
         /// Loads the A1 certificate from the configured file and adds it to the current user's
-        /// "Pessoal" store. Returns null when the path or the password is empty. Throws with the
+        /// personal (My) store. Returns null when the path or the password is empty. Throws with the
         /// validity period when the certificate chain does not verify.
         /// </summary>
         public X509Certificate2 ObterCertificadoPasta()
@@ -297,7 +297,7 @@ namespace Talledex.UAU.Cobranca.Services.Servicos.BoletoDigital.Santander
             if (!string.IsNullOrEmpty(InfoAutenticacao.PastaCertificadoA1) && !string.IsNullOrEmpty(InfoAutenticacao.SenhaCertificadoA1))
             {
                 var cert = new X509Certificate2(InfoAutenticacao.PastaCertificadoA1, InfoAutenticacao.SenhaCertificadoA1, X509KeyStorageFlags.PersistKeySet | X509KeyStorageFlags.MachineKeySet | X509KeyStorageFlags.UserKeySet | X509KeyStorageFlags.Exportable);
-                var store = new X509Store("Pessoal", StoreLocation.CurrentUser);
+                var store = new X509Store(StoreName.My, StoreLocation.CurrentUser);
                 store.Open(OpenFlags.ReadWrite);
                 store.Add(cert);
                 store.Close();
