@@ -338,7 +338,7 @@ namespace Talledex.UAU.Cobranca.Services.Servicos.BoletoDigital.SicoobDigital
                 // store on every call.
                 X509Certificate2 certificadoConsulta = new X509Certificate2(InfoAutenticacao.PastaCertificadoA1, InfoAutenticacao.SenhaCertificadoA1, X509KeyStorageFlags.UserKeySet | X509KeyStorageFlags.MachineKeySet | X509KeyStorageFlags.Exportable | X509KeyStorageFlags.PersistKeySet);
 
-                X509Store root = new X509Store("Pessoal", StoreLocation.CurrentUser);
+                X509Store root = new X509Store(StoreName.My, StoreLocation.CurrentUser);
                 root.Open(OpenFlags.ReadWrite);
                 root.Add(certificadoConsulta);
                 root.Close();
@@ -362,7 +362,7 @@ namespace Talledex.UAU.Cobranca.Services.Servicos.BoletoDigital.SicoobDigital
             {
                 X509Certificate2 certificadoConsulta = new X509Certificate2(Convert.FromBase64String(certificado), InfoAutenticacao.SenhaCertificadoA1, X509KeyStorageFlags.UserKeySet | X509KeyStorageFlags.MachineKeySet | X509KeyStorageFlags.Exportable | X509KeyStorageFlags.PersistKeySet);
 
-                X509Store root = new X509Store("Pessoal", StoreLocation.CurrentUser);
+                X509Store root = new X509Store(StoreName.My, StoreLocation.CurrentUser);
                 root.Open(OpenFlags.ReadWrite);
                 root.Add(certificadoConsulta);
                 root.Close();
@@ -690,8 +690,12 @@ namespace Talledex.UAU.Cobranca.Services.Servicos.BoletoDigital.SicoobDigital
                 // The token response is read only after the whole body has been written to the
                 // request stream. GetResponse sends the request, so writing after it would be
                 // lost.
-                AutenticacaoSicoobDigital autenticacao = JsonConvert.DeserializeObject<AutenticacaoSicoobDigital>(new StreamReader(_request.GetResponse().GetResponseStream()).ReadToEnd());
-                return autenticacao;
+                using (WebResponse resposta = _request.GetResponse())
+                using (StreamReader leitor = new StreamReader(resposta.GetResponseStream()))
+                {
+                    AutenticacaoSicoobDigital autenticacao = JsonConvert.DeserializeObject<AutenticacaoSicoobDigital>(leitor.ReadToEnd());
+                    return autenticacao;
+                }
             }
             catch (Exception ex)
             {
