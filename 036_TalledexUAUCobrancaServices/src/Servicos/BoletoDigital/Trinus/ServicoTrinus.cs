@@ -24,8 +24,8 @@ namespace Talledex.UAU.Cobranca.Services.Servicos.BoletoDigital.Trinus
     public partial class ServicoTrinus : IServiceFactoryBoletoDigital
     {
         /// <summary>
-        /// This is a process-wide token cache shared by every instance and every client id. Add and
-        /// Remove run without locking, so concurrent calls share this list unguarded.
+        /// This is a process-wide token cache shared by every instance and every client id. Add,
+        /// Remove, Clear and lookups lock on the list itself.
         /// </summary>
         public static List<AutenticacaoTrinus> _listaAutenticacaoTrinus = new List<AutenticacaoTrinus>();
         private PadraoCobranca _padraoCobranca;
@@ -93,7 +93,7 @@ namespace Talledex.UAU.Cobranca.Services.Servicos.BoletoDigital.Trinus
                     // authentication.
                     InfoAutenticacao.DataHoraAutenticacao = DateTimeOffset.FromUnixTimeSeconds(resultadoAutenticacao.exp).DateTime.ToLocalTime();
                     InfoAutenticacao.AccessToken = resultadoAutenticacao.token;
-                    _listaAutenticacaoTrinus.Add(resultadoAutenticacao);
+                    lock (_listaAutenticacaoTrinus) _listaAutenticacaoTrinus.Add(resultadoAutenticacao);
                 }
                 else
                 {
@@ -141,11 +141,14 @@ namespace Talledex.UAU.Cobranca.Services.Servicos.BoletoDigital.Trinus
                     return resultado;
                 }
 
-                var Autenticacoes = listaAutenticacaoTrinus.Where(item => item.ClientId == clientId && item.ClientSecret == clientSecret);
-
-                if (Autenticacoes.Count() > 0 && DataExpiracaoTokenIsValida(Autenticacoes.First()))
+                lock (listaAutenticacaoTrinus)
                 {
-                    resultado = Autenticacoes.First();
+                    var Autenticacoes = listaAutenticacaoTrinus.Where(item => item.ClientId == clientId && item.ClientSecret == clientSecret);
+
+                    if (Autenticacoes.Count() > 0 && DataExpiracaoTokenIsValida(Autenticacoes.First()))
+                    {
+                        resultado = Autenticacoes.First();
+                    }
                 }
 
                 return resultado;
@@ -175,7 +178,7 @@ namespace Talledex.UAU.Cobranca.Services.Servicos.BoletoDigital.Trinus
                 }
                 else
                 {
-                    _listaAutenticacaoTrinus.Remove(autenticacaoTrinus);
+                    lock (_listaAutenticacaoTrinus) _listaAutenticacaoTrinus.Remove(autenticacaoTrinus);
                     return false;
                 }
             }
@@ -527,7 +530,7 @@ namespace Talledex.UAU.Cobranca.Services.Servicos.BoletoDigital.Trinus
 
         public void LimparListaAutenticacao()
         {
-            _listaAutenticacaoTrinus.Clear();
+            lock (_listaAutenticacaoTrinus) _listaAutenticacaoTrinus.Clear();
         }
 
         /// <summary>
@@ -1001,8 +1004,9 @@ namespace Talledex.UAU.Cobranca.Services.Servicos.BoletoDigital.Trinus
 
         /// <summary>
         /// Asks for boletos discharged within a single day, using the same date for both start and
-        /// end. Only entries with paid set to true are kept. Any failure, including an
-        /// authentication failure, yields an empty list with no error reported.
+        /// end. Only entries with paid set to true are kept. An authentication failure or a
+        /// reply other than 200 yields an empty list with no error reported; an exception during
+        /// the query is rethrown to the caller.
         /// </summary>
         public List<RespostaCobrancaBoletoDigital> ConsultarCobranca(int page, string conta, DateTime movimentacao)
         {
@@ -1041,6 +1045,7 @@ namespace Talledex.UAU.Cobranca.Services.Servicos.BoletoDigital.Trinus
             catch (Exception)
             {
                 resultado.Sucesso = false;
+                throw;
             }
 
             return resultadoCobranca;
@@ -1188,9 +1193,10 @@ namespace Talledex.UAU.Cobranca.Services.Servicos.BoletoDigital.Trinus
 
                         foreach (var loteBoleto in retornoErp)
                         {
-                            mensagemErro = TratarStateTypeRetornoTrinus(loteBoleto.stateType, loteBoleto.erpSystemCodes, numeroLote);
-                            if (!string.IsNullOrEmpty(mensagemErro))
+                            string mensagemStatus = TratarStateTypeRetornoTrinus(loteBoleto.stateType, loteBoleto.erpSystemCodes, numeroLote);
+                            if (!string.IsNullOrEmpty(mensagemStatus))
                             {
+                                mensagemErro = mensagemStatus;
                                 resultado.Sucesso = false;
                                 return null;
                             }
