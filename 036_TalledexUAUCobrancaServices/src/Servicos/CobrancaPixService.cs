@@ -171,26 +171,30 @@ namespace Talledex.UAU.Cobranca.Services.Servicos
         public IResultado CancelandoPixDaVendaPorTipoBusca(string obra, int numeroVenda, int Empresa, int status, int tipoBusca, int numeroParcela = 0, string tipoParcela = "", int numParcGer = 0)
         {
             var resultado = new Resultado { Sucesso = false };
+            bool sucesso = true;
 
             try
             {
                 if (tipoBusca == 0)
                 {
-                    CancelarPixStatus(status, obra, numeroVenda, Empresa, tipoBusca);
+                    sucesso = CancelarPixStatus(status, obra, numeroVenda, Empresa, tipoBusca).Sucesso;
                 }
                 else if (tipoBusca == 1)
                 {
                     List<string> txIds = VerificaPixParaParcela(obra, numeroVenda, Empresa, numeroParcela, tipoParcela, numParcGer);
 
-                    // Each txid is updated separately, and the individual results are ignored. A
-                    // parcel with no Pix therefore still returns Sucesso true.
+                    // Each txid is updated separately, and any failed update makes the whole result
+                    // fail. A parcel with no Pix therefore still returns Sucesso true.
                     txIds.ForEach(txid =>
                     {
-                        CancelarPixStatus(status, obra, numeroVenda, Empresa, tipoBusca, txid);
+                        if (!CancelarPixStatus(status, obra, numeroVenda, Empresa, tipoBusca, txid).Sucesso)
+                        {
+                            sucesso = false;
+                        }
                     });
                 }
 
-                resultado.Sucesso = true;
+                resultado.Sucesso = sucesso;
                 return resultado;
             }
             catch (Exception)
