@@ -593,10 +593,9 @@ namespace Talledex.UAU.Cobranca.Services.Servicos.Sicoob
                 dataStream = requisicao.GetRequestStream();
                 dataStream.Write(byteArray, 0, byteArray.Length);
 
-                var response = (HttpWebResponse)requisicao.GetResponse();
-
-                var responseStream = new StreamReader(response.GetResponseStream());
-                return JsonConvert.DeserializeObject<Autenticacao>(responseStream.ReadToEnd());
+                using (var response = (HttpWebResponse)requisicao.GetResponse())
+                using (var responseStream = new StreamReader(response.GetResponseStream()))
+                    return JsonConvert.DeserializeObject<Autenticacao>(responseStream.ReadToEnd());
             }
             catch (Exception ex)
             {
@@ -605,8 +604,8 @@ namespace Talledex.UAU.Cobranca.Services.Servicos.Sicoob
             }
             finally
             {
-                // Only the request stream is closed here. The response and its reader are left
-                // open.
+                // The request stream is closed here. The response and its reader are disposed
+                // by their using blocks.
                 if (dataStream != null)
                     dataStream.Close();
             }
