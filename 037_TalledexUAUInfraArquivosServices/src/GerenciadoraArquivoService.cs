@@ -17,8 +17,9 @@ namespace Talledex.UAU.Infra.Arquivos.Services
         private readonly ArmazenamentoSistemaArquivo armazenamentoSistemaArquivo = new ArmazenamentoSistemaArquivo();
         public void GravarArquivo(Arquivo arquivo, string caminhoPadrao, bool substituir)
         {
-            // The configured storage instance obtained here is never used. The file is always
-            // written through the local file-system store.
+            // The file is written through the configured storage instance obtained here. The disk
+            // store writes the bytes to caminhoPadrao; the blob and FTP stores send a local file, so
+            // they are given the one written there.
             IArmazenamento armazenamento = GetInstanceArmazenamento();
 
             Dradevio.Utils.Arquivo novoArquivo = new Dradevio.Utils.Arquivo()
@@ -31,6 +32,12 @@ namespace Talledex.UAU.Infra.Arquivos.Services
                 Url = arquivo.Url
             };
             armazenamentoSistemaArquivo.GravarArquivo(novoArquivo, caminhoPadrao, substituir);
+            if (!(armazenamento is ArmazenamentoSistemaArquivo))
+            {
+                novoArquivo.Diretorio = caminhoPadrao;
+                novoArquivo.Nome = Path.GetFileName(arquivo.Nome);
+                armazenamento.GravarArquivo(novoArquivo);
+            }
         }
 
         public bool MoverArquivos(string origem, string destino)
@@ -48,8 +55,7 @@ namespace Talledex.UAU.Infra.Arquivos.Services
         /// </summary>
         public byte[] ObterArquivo(Arquivo arquivo)
         {
-            // Reading goes through the configured storage type, unlike writing, so a file may be
-            // read from a different backend than the one it was written to.
+            // Reading goes through the configured storage type, like writing.
             IArmazenamento armazenamento = GetInstanceArmazenamento();
             Dradevio.Utils.Arquivo arquiv = new Dradevio.Utils.Arquivo()
             {
