@@ -61,7 +61,14 @@ namespace Talledex.UAU.Infra.Arquivos.Services
                 Key = key
             };
 
-            client.DeleteObject(request);
+            try
+            {
+                client.DeleteObject(request);
+            }
+            finally
+            {
+                client.Dispose();
+            }
         }
 
         private List<ArquivoNuvem> Listar()
@@ -104,34 +111,41 @@ namespace Talledex.UAU.Infra.Arquivos.Services
         /// </summary>
         public static byte[] BaixarArquivo(string bucket, string path)
         {
-            Amazon.S3.Transfer.TransferUtility transferUtility = new Amazon.S3.Transfer.TransferUtility(usuario, senha);
+            using (Amazon.S3.Transfer.TransferUtility transferUtility = new Amazon.S3.Transfer.TransferUtility(usuario, senha))
+            {
+                if (path.StartsWith("\\"))
+                {
+                    path = path.TrimStart('\\');
+                }
+                // The first attempt uses the key without a leading slash.
+                string key = path.Replace(":", "").Replace("\\", "/");
+                try
+                {
+                    using (Stream stream = transferUtility.OpenStream(bucket, key))
+                    {
+                        return ReadToEnd(stream);
+                    }
+                }
+                catch
+                {
+                    //nao existia \/ na frente tentar novamente adicionando
+                }
+                try
+                {
+                    // Objects stored through TransformarCaminho begin with "/", so the download is
+                    // retried with that prefix. A failure on this second attempt is what reaches the
+                    // caller.
+                    key = "/" + key;
 
-            if (path.StartsWith("\\"))
-            {
-                path = path.TrimStart('\\');
-            }
-            // The first attempt uses the key without a leading slash.
-            string key = path.Replace(":", "").Replace("\\", "/");
-            try
-            {
-                return ReadToEnd(transferUtility.OpenStream(bucket, key));
-            }
-            catch
-            {
-                //nao existia \/ na frente tentar novamente adicionando
-            }
-            try
-            {
-                // Objects stored through TransformarCaminho begin with "/", so the download is
-                // retried with that prefix. A failure on this second attempt is what reaches the
-                // caller.
-                key = "/" + key;
-              
-                return ReadToEnd(transferUtility.OpenStream(bucket, key));
-            }
-            catch (Exception e)
-            {
-                throw;
+                    using (Stream stream = transferUtility.OpenStream(bucket, key))
+                    {
+                        return ReadToEnd(stream);
+                    }
+                }
+                catch (Exception e)
+                {
+                    throw;
+                }
             }
         }
 
@@ -297,12 +311,42 @@ namespace Talledex.UAU.Infra.Arquivos.Services
             ListObjectsRequest request = new ListObjectsRequest();
             request.BucketName = bucket;
 
-            // A single ListObjects call returns at most one page of results, so larger buckets are
-            // only partly listed.
-            List<S3Object> ListaObjets = client.ListObjects(request).S3Objects;
+            // ListObjects results are read page by page until the whole bucket is listed.
+            List<S3Object> ListaObjets;
+            try
+            {
+                ListaObjets = ListarObjetos(client, request);
+            }
+            finally
+            {
+                client.Dispose();
+            }
 
             lst.AddRange(ObterDiretorios(ListaObjets));
             return lst;
+        }
+
+        private static List<S3Object> ListarObjetos(AmazonS3Client client, ListObjectsRequest request)
+        {
+            List<S3Object> objetos = new List<S3Object>();
+            ListObjectsResponse resposta;
+            do
+            {
+                resposta = client.ListObjects(request);
+                objetos.AddRange(resposta.S3Objects);
+                if (resposta.S3Objects.Count > 0)
+                {
+                    request.Marker = resposta.S3Objects.Last().Key;
+                }
+            } while (resposta.IsTruncated && resposta.S3Objects.Count > 0);
+            return objetos;
+        }
+
+        private string ObterParentDiretorio(string bucketName, string key)
+        {
+            string pai = Path.GetDirectoryName(key)?.TrimStart(Path.DirectorySeparatorChar);
+            string ultimaparede = string.IsNullOrEmpty(pai) ? string.Empty : @"\";
+            return $"{bucketName}:{Path.DirectorySeparatorChar}{pai}{ultimaparede}";
         }
 
         private List<ArquivoNuvem> ObterDiretorios(List<S3Object> listaObjects)
@@ -328,7 +372,7 @@ namespace Talledex.UAU.Infra.Arquivos.Services
                         Tipo = "Diretorio",
                         Extencao = string.Empty,
                         isArquivo = false,
-                        Parent = ObterParent(item)
+                        Parent = ObterParentDiretorio(item.BucketName, key)
                     });
                 }
             }
@@ -345,10 +389,17 @@ namespace Talledex.UAU.Infra.Arquivos.Services
             request.BucketName = bucket;
 
             // Zero-byte objects are treated as folder markers and left out of the file list.
-            List<S3Object> ListaObjets = client.ListObjects(request)
-                                               .S3Objects
+            List<S3Object> ListaObjets;
+            try
+            {
+                ListaObjets = ListarObjetos(client, request)
                                                .Where(x => x.Size > 0)
                                                .ToList();
+            }
+            finally
+            {
+                client.Dispose();
+            }
 
             lst.AddRange
             (
@@ -358,7 +409,7 @@ namespace Talledex.UAU.Infra.Arquivos.Services
                     NomeCompleto = ObterNomeCompleto(item),
                     Tamanho = item.Size.ToString(),
                     Tipo = "Arquivo",
-                    Extencao = item.Key.Split('.').LastOrDefault(),
+                    Extencao = item.Key.Split('/').Last().Contains(".") ? item.Key.Split('.').LastOrDefault() : string.Empty,
                     isArquivo = true,
                     Parent = ObterParent(item),
                 })
