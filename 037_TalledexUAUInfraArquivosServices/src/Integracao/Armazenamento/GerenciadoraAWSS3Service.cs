@@ -27,11 +27,15 @@ namespace Talledex.UAU.Infra.Arquivos.Services.Integracao.Armazenamento
             _repository.Query.Load("AND");
             IntegracaoInfo _info = new IntegracaoInfo();
 
-            // When no Integracao row matches, _info stays a new, empty object with Num_int 0, and
-            // its config rows are saved under key 0.
+            // When no Integracao row matches, nothing is saved and null is returned, as CarregarDados
+            // would return for that service.
             if (_repository.RowCount > 0)
             {
                 _info = _repository.GetInfoData();
+            }
+            else
+            {
+                return null;
             }
 
             int num_int = _info == null ? 0 : _info.Num_int;
