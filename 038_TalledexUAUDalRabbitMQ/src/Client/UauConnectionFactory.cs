@@ -162,6 +162,19 @@ namespace Talledex.UAU.Dal.RabbitMQ.Client
                         ErrorOccurred = new Exception($"{inner.Message} - {msg}", inner);
                     });
 
+                if (Connection != null)
+                {
+                    // The previous connection is released before a new one replaces it. Its own
+                    // events call this method on its loop thread, which its Dispose waits for, so it
+                    // is disposed on another thread.
+                    IConnection anterior = Connection;
+                    anterior.ConnectionShutdown -= OnConnectionShutdown;
+                    anterior.CallbackException -= OnCallbackException;
+                    anterior.ConnectionBlocked -= OnConnectionBlocked;
+                    System.Threading.Tasks.Task.Run(() => anterior.Dispose());
+                    Connection = null;
+                }
+
                 try
                 {
                     policy.Execute(() =>
@@ -169,10 +182,11 @@ namespace Talledex.UAU.Dal.RabbitMQ.Client
                         Connection = connectionFactory.CreateConnection();
                     });
                 }
-                catch
+                catch (Exception ex)
                 {
-                    // Reached when every attempt failed. ErrorOccurred then holds the last retried
-                    // error.
+                    // Reached when every attempt failed or a non-retried error occurred.
+                    // ErrorOccurred then holds the last retried error, or else that exception.
+                    ErrorOccurred = ErrorOccurred ?? ex;
                     return false;
                 }
 
