@@ -161,10 +161,11 @@ namespace Talledex.UAU.Dal.RabbitMQ.Client
             // propagate to the caller.
             using (IModel model = this.CreateModel())
             {
-                // autoAck true removes each message as it is fetched. If a later message fails to
-                // deserialize, the earlier ones are lost, and the whole call returns the error.
-                BasicGetResult result = model.BasicGet(Queue, true);
+                // Messages are acknowledged together only after all have been read. If one fails to
+                // deserialize, none is acknowledged, so closing the channel returns them to the queue.
+                BasicGetResult result = model.BasicGet(Queue, false);
                 List<T> listValue = new List<T>();
+                ulong lastDeliveryTag = 0;
                 try
                 {
                     // BasicGet returns null when the queue is empty, which ends the loop. An empty
@@ -173,8 +174,11 @@ namespace Talledex.UAU.Dal.RabbitMQ.Client
                     {
                         T _msg = JsonConvert.DeserializeObject<T>(Encoding.UTF8.GetString(result.Body.ToArray()));
                         listValue.Add(_msg);
-                        result = model.BasicGet(Queue, true);
+                        lastDeliveryTag = result.DeliveryTag;
+                        result = model.BasicGet(Queue, false);
                     }
+                    if (lastDeliveryTag > 0)
+                        model.BasicAck(lastDeliveryTag, true);
                     return new UauReceivedResult<T[]>(listValue.ToArray());
                 }
                 catch (Exception ex)
