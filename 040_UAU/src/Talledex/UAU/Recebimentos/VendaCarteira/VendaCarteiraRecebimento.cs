@@ -88,15 +88,15 @@ namespace Talledex.UAU.Recebimentos.VendaCarteira
                 // Each delete takes an array of sale ids. A one-element array lets the same
                 // repository calls that Deletar uses handle a single sale.
                 var id_vc = new[] { vc.Id_vc };
-                taskList.Add(Task.Run(() => repository.ExcluirVendaCarteiraObraPorIdVc(id_vc)));
-                taskList.Add(Task.Run(() => repository.ExcluirVendaCarteiraCapPorIdVc(id_vc)));
-                taskList.Add(Task.Run(() => repository.ExcluirVendaCarteiraParcelaPorIdVc(id_vc)));
-                taskList.Add(Task.Run(() => repository.ExcluirVendaCarteiraVendaPorIdVc(id_vc)));
+                repository.ExcluirVendaCarteiraObraPorIdVc(id_vc);
+                repository.ExcluirVendaCarteiraCapPorIdVc(id_vc);
+                repository.ExcluirVendaCarteiraParcelaPorIdVc(id_vc);
+                repository.ExcluirVendaCarteiraVendaPorIdVc(id_vc);
 
                 if (excluir)
-                    taskList.Add(Task.Run(() => repository.ExcluirVendaCarteiraReceberRecebidaPorIdVc(id_vc, false)));
+                    repository.ExcluirVendaCarteiraReceberRecebidaPorIdVc(id_vc, false);
 
-                taskList.Add(Task.Run(() => repository.ExcluirVendaCarteiraFIDCPorIdVc(id_vc)));
+                repository.ExcluirVendaCarteiraFIDCPorIdVc(id_vc);
 
                 // All deletes must finish before the inserts below. Otherwise new rows could be
                 // removed by a delete that is still running.
@@ -321,19 +321,18 @@ namespace Talledex.UAU.Recebimentos.VendaCarteira
 
                 var anexo = FabricaServicos.CriarInstanciaObjeto<IComentarioVendaCarteiraRecebimento>();
 
-                // id_vc is the foreach variable, so each lambda captures its own sale id. That
-                // holds in C# 5 and later, where the loop variable is scoped per iteration.
+                // id_vc is the foreach variable, so each call gets its own sale id.
                 foreach (var id_vc in id_vcs)
-                    taskList.Add(Task.Run(() => anexo.ExcluindoComentario(string.Format("VENDACARTEIRA {0}", id_vc))));
+                    anexo.ExcluindoComentario(string.Format("VENDACARTEIRA {0}", id_vc));
 
-                taskList.Add(Task.Run(() => repository.ExcluirVendaCarteiraObraPorIdVc(id_vcs.ToArray())));
-                taskList.Add(Task.Run(() => repository.ExcluirVendaCarteiraCapPorIdVc(id_vcs.ToArray())));
-                taskList.Add(Task.Run(() => repository.ExcluirVendaCarteiraParcelaPorIdVc(id_vcs.ToArray())));
-                taskList.Add(Task.Run(() => repository.ExcluirVendaCarteiraVendaPorIdVc(id_vcs.ToArray())));
+                repository.ExcluirVendaCarteiraObraPorIdVc(id_vcs.ToArray());
+                repository.ExcluirVendaCarteiraCapPorIdVc(id_vcs.ToArray());
+                repository.ExcluirVendaCarteiraParcelaPorIdVc(id_vcs.ToArray());
+                repository.ExcluirVendaCarteiraVendaPorIdVc(id_vcs.ToArray());
                 // Here linked installments are deleted with the flag set to true, while Alterar
                 // passes false. The flag changes how the repository treats those rows.
-                taskList.Add(Task.Run(() => repository.ExcluirVendaCarteiraReceberRecebidaPorIdVc(id_vcs.ToArray(), true)));
-                taskList.Add(Task.Run(() => repository.ExcluirVendaCarteiraFIDCPorIdVc(id_vcs.ToArray())));
+                repository.ExcluirVendaCarteiraReceberRecebidaPorIdVc(id_vcs.ToArray(), true);
+                repository.ExcluirVendaCarteiraFIDCPorIdVc(id_vcs.ToArray());
 
                 Task.WaitAll(taskList.ToArray());
                 taskList.Clear();
