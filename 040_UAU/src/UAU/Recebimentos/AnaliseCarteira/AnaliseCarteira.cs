@@ -337,12 +337,14 @@ namespace UAU.Recebimentos.AnaliseCarteira
                         // count.
                         void AdicionarCsvAoZip(string nomeArquivo, IEnumerable<string[]> dados, IEnumerable<string> cabecalho)
                         {
+                            string EscaparCampo(string campo) => campo != null && campo.IndexOfAny(new[] { ';', '"', '\r', '\n' }) >= 0 ? "\"" + campo.Replace("\"", "\"\"") + "\"" : campo;
+
                             StringBuilder csvBuilder = new StringBuilder();
-                            csvBuilder.AppendLine(string.Join(";", cabecalho));
+                            csvBuilder.AppendLine(string.Join(";", cabecalho.Select(EscaparCampo)));
 
                             foreach (var linha in dados)
                             {
-                                csvBuilder.AppendLine(string.Join(";", linha));
+                                csvBuilder.AppendLine(string.Join(";", linha.Select(EscaparCampo)));
                             }
 
                             using (Stream arquivoCompactadoStream = zipArchive.CreateEntry(nomeArquivo).Open())
@@ -470,10 +472,10 @@ namespace UAU.Recebimentos.AnaliseCarteira
                         var cabecalhoVendasReceber = new[] { "ChaveVenda", "Id SPE", "Codigo Empreendimento", "Numero da Venda", "Numero da Parcela", "Numero geral da parcela", "Codigo Tipo Parcela",
                                                                                                 "Tipo de Parcela", "Data de Vencimento", "Valor Principal", "Valor Reajustado", "Valor Reajustado Quitacao", "Data Atualizacao Valor Presente", "Amortizacao",
                                                                                                 "Begin-End", "Dias de carencia para Atraso", "Dias de carencia para Atraso Correcao",
-                                                                                                "Cobrar Correcao", "Cobrar Imposto", "Cobrar Juros Atraso", "Cobrar Juros Atraso",
+                                                                                                "Cobrar Correcao", "Cobrar Imposto", "Cobrar Juros Atraso",
                                                                                                 "Cobrar Juros ProRata", "Cobrar Multa", "Cobrar Taxa Administracao", "Data Inicio Reajuste da Parcela", "Codigo do Grupo de Plano Indexador", "Codigo do indice de Reajuste",
                                                                                                 "Taxa de Primeiro Juros da Parcela", "Num Parc Origem - Parcela Desm. Recb. Parcial", "Origem Custa", "Tipo Seguro", "Valor Desconto da Custa",
-                                                                                                "Valor Desconto do Imposto", "Valor Residuo", "Valor Taxa Boleto", "Descr. Frequencia Vencimento", "DescrPcbAvulso", "Codigo Banco Cobranca" };
+                                                                                                "Valor Desconto do Imposto", "Valor Residuo", "Valor Taxa Boleto", "Detalhes Vencimento", "Descr. Frequencia Vencimento", "DescrPcbAvulso", "Codigo Banco Cobranca" };
 
                         Separador = " VENDASRECEBER ";
                         NomeArquivoDados = $"{dataAtual}-talledex-empreendimentos-detalhado-{Separador.Trim().ToLower()}-00001.csv";
@@ -644,6 +646,8 @@ namespace UAU.Recebimentos.AnaliseCarteira
                 // body needs them as text.
                 request.accessKey = System.Runtime.InteropServices.Marshal.PtrToStringUni(valueSecure);
                 request.secret = System.Runtime.InteropServices.Marshal.PtrToStringUni(valueSecure2);
+                System.Runtime.InteropServices.Marshal.ZeroFreeBSTR(valueSecure);
+                System.Runtime.InteropServices.Marshal.ZeroFreeBSTR(valueSecure2);
                 request.tenantName = tenantName;
                 method = new ApiMethodRoute(TipoMetodo.POST, TipoContent.Json, Url_Autenticacao_Sandbox);
             }
@@ -653,6 +657,8 @@ namespace UAU.Recebimentos.AnaliseCarteira
                 var valueSecure2 = System.Runtime.InteropServices.Marshal.SecureStringToBSTR(client_secret);
                 request.accessKey = System.Runtime.InteropServices.Marshal.PtrToStringUni(valueSecure);
                 request.secret = System.Runtime.InteropServices.Marshal.PtrToStringUni(valueSecure2);
+                System.Runtime.InteropServices.Marshal.ZeroFreeBSTR(valueSecure);
+                System.Runtime.InteropServices.Marshal.ZeroFreeBSTR(valueSecure2);
                 request.tenantName = tenantName;
                 method = new ApiMethodRoute(TipoMetodo.POST, TipoContent.Json, Url_Autenticacao);
             }
@@ -812,11 +818,19 @@ namespace UAU.Recebimentos.AnaliseCarteira
             // call.
             UAUPrompt.SetMessageProgress("Enviando dados...", 0, 0);
             //Obtem o token
-            ObterTokenAcesso();
+            if (!ObterTokenAcesso())
+            {
+                UAUPrompt.SetProgress(0);
+                return false;
+            }
             UAUPrompt.SetMessageProgress("Enviando dados...", 20, 0);
 
             //Obtem a url do arquivo
-            RequestCompleteUpload(false);
+            if (!RequestCompleteUpload(false))
+            {
+                UAUPrompt.SetProgress(0);
+                return false;
+            }
 
             UAUPrompt.SetMessageProgress("Enviando dados...", 40, 0);
             //seta a rota os dados na rota externa do DataLake
@@ -828,7 +842,7 @@ namespace UAU.Recebimentos.AnaliseCarteira
                 // leaveOpen is true so memoryStream stays usable after the writer is disposed.
                 // Flush must run before the raw ZIP bytes are written, or the multipart header
                 // text would land after them.
-                using (StreamWriter writer = new StreamWriter(memoryStream, Encoding.UTF8, 1024, true))
+                using (StreamWriter writer = new StreamWriter(memoryStream, new UTF8Encoding(false), 1024, true))
                 {
                     // The multipart body is assembled by hand with the literal boundary
                     // "boundary". It consists of the header lines, a blank line, the ZIP bytes and
@@ -851,7 +865,11 @@ namespace UAU.Recebimentos.AnaliseCarteira
 
                     if (response.StatusCode == 200)
                     {
-                        RequestCompleteUpload(true);
+                        if (!RequestCompleteUpload(true))
+                        {
+                            UAUPrompt.SetProgress(0);
+                            return false;
+                        }
                         UAUPrompt.SetMessageProgress("Dados enviados com sucesso", 100, 10);
                         return true;
 
