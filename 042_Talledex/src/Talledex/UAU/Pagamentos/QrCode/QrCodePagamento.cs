@@ -404,7 +404,7 @@ namespace Talledex.UAU.Pagamentos.QrCode
                     if (id.Equals("05"))
                     {
                         tamanho = campo.Substring(id.Length, 2);
-                        campo = campo.Remove(0, id.Length + tamanho.Length);
+                        campo = campo.Substring(id.Length + tamanho.Length, int.Parse(tamanho));
                         return campo;
                     }
                 }
