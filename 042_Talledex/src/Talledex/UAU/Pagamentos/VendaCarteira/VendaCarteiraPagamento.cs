@@ -97,12 +97,14 @@ namespace Talledex.UAU.Pagamentos.VendaCarteira
 
                 foreach (int id_vc in id_vcs)
                 {
-                    // Every task uses the same service from this one unit of work, and all deletes
-                    // must finish before the commit. An empty list commits with nothing deleted.
+                    // Every task uses the same service from this one unit of work, so each delete
+                    // finishes before the next starts and all finish before the commit. An empty
+                    // list commits with nothing deleted.
                     tasks.Add(Task.Run(() =>
                     {
                         repository.ExcluirVendaCarteiraProcPag_PorIdVc(id_vc);
                     }));
+                    tasks[tasks.Count - 1].Wait();
                 }
 
                 Task.WaitAll(tasks.ToArray());
