@@ -202,37 +202,37 @@ namespace UAU.Pagamentos.DistribuicaoLucroDividendos
                 foreach (var item in valores)
                 {
                     //Tarefa para apagar os registros de controle financeiro do valor gerado
-                    tasks.Add(Task.Run(() =>
+                    tasks.Add(ExecutarSincrono(() =>
                     {
                         IDistribuicaoLucroGeradaValorControleFin[] cf = repository.ConsultarDistribuicaoLucroGeradaValorControleFin(item.Id_dlgv).ToArray();
                         repository.ExcluirLista(cf);
                     }));
                     //Tarefa para apagar os registros de despesa por sócio do valor gerado
-                    tasks.Add(Task.Run(() =>
+                    tasks.Add(ExecutarSincrono(() =>
                     {
                         IDistribuicaoLucroGeradaValorDespSocio[] ds = repository.ConsultarDistribuicaoLucroGeradaValorDespSocio(item.Id_dlgv).ToArray();
                         repository.ExcluirLista(ds);
                     }));
                     //Tarefa para apagar os registros de distrato valor gerado
-                    tasks.Add(Task.Run(() =>
+                    tasks.Add(ExecutarSincrono(() =>
                     {
                         IDistribuicaoLucroGeradaValorDistrato[] dd = repository.ConsultarDistribuicaoLucroGeradaValorDistrato(item.Id_dlgv).ToArray();
                         repository.ExcluirLista(dd);
                     }));
                     //Tarefa para apagar os registros de processo de pagamento do valor gerado
-                    tasks.Add(Task.Run(() =>
+                    tasks.Add(ExecutarSincrono(() =>
                     {
                         IDistribuicaoLucroGeradaValorProcesso[] dp = repository.ConsultarDistribuicaoLucroGeradaValorProcesso(item.Id_dlgv).ToArray();
                         repository.ExcluirLista(dp);
                     }));
                     //Tarefa para apagar os registros de recebimento de pagamentos do valor gerado
-                    tasks.Add(Task.Run(() =>
+                    tasks.Add(ExecutarSincrono(() =>
                     {
                         IDistribuicaoLucroGeradaValorRecebePgtoDiv[] rp = repository.ConsultarDistribuicaoLucroGeradaValorRecebePgtoDiv(item.Id_dlgv).ToArray();
                         repository.ExcluirLista(rp);
                     }));
                     //Tarefa para apagar os registros de transferências bancárias do valor gerado
-                    tasks.Add(Task.Run(() =>
+                    tasks.Add(ExecutarSincrono(() =>
                     {
                         IDistribuicaoLucroGeradaValorTransfBco[] tb = repository.ConsultarDistribuicaoLucroGeradaValorTransfBco(item.Id_dlgv).ToArray();
                         repository.ExcluirLista(tb);
@@ -394,10 +394,8 @@ namespace UAU.Pagamentos.DistribuicaoLucroDividendos
         /// <summary>
         /// Saves a generated distribution together with its partner shares and the detail rows of
         /// each value. The header row is inserted first because its new id is stamped on every
-        /// partner and value row. The header insert and the final commit use this method's own unit
-        /// of work, while InserirLista and Inserir each open and commit their own. A failure
-        /// reported after those calls therefore leaves the header uncommitted but not the rows they
-        /// wrote.
+        /// partner and value row. The header, partner, value and detail inserts all use this method's
+        /// own unit of work, so a failure reported before the commit leaves none of them committed.
         /// </summary>
         public int GravarDistribuicaoLucroGerada(IDistribuicaoLucroGerada gerada, List<IDistribuicaoLucroGeradaSocio> socios, List<IDistribuicaoLucroGeradaValorDetalhamento> valores)
         {
@@ -412,7 +410,7 @@ namespace UAU.Pagamentos.DistribuicaoLucroDividendos
                 // ConvertAll mutates the same partner objects in place and returns them, so the
                 // caller's instances also carry the new id.
                 socios = socios.ConvertAll(x => { x.Iddlg_dlgs = id_dlg; return x; });
-                InserirLista(socios.ToArray());
+                repository.InserirLista(socios.ToArray());
 
 
                 // For each value the parent row is written synchronously so that its id is known
@@ -422,7 +420,7 @@ namespace UAU.Pagamentos.DistribuicaoLucroDividendos
                 {
                     //Recupera os dados específicos do selecionado após salvar o pai
                     item.Iddlg_dlgv = id_dlg;
-                    int id = Inserir<IDistribuicaoLucroGeradaValor>(item); //Salva os dados
+                    int id = (int)repository.InserirUnico((IDistribuicaoLucroGeradaValor)item); //Salva os dados
                     // Composicao_dlgv selects the detail type: 4 is financial control, 5 is bank
                     // transfers and 6 is contract cancellations. Any other value is split by
                     // TipoValor_dlgv, where 1 means receipts and anything else means payment
@@ -433,11 +431,11 @@ namespace UAU.Pagamentos.DistribuicaoLucroDividendos
                         case 4:
                             IDistribuicaoLucroGeradaValorControleFin[] controleFinanceiro = (IDistribuicaoLucroGeradaValorControleFin[])item.Detalhamento;
                             //Insere os dados detalhados da empresa
-                            tasks.Add(Task.Run(() =>
+                            tasks.Add(ExecutarSincrono(() =>
                             {
                                 try
                                 {
-                                    InserirLista(controleFinanceiro.Select(x => { x.Iddlgv_dlgvc = id; return x; }).ToArray());
+                                    repository.InserirLista(controleFinanceiro.Select(x => { x.Iddlgv_dlgvc = id; return x; }).ToArray());
                                 }
                                 catch (Exception ex)
                                 {
@@ -448,12 +446,12 @@ namespace UAU.Pagamentos.DistribuicaoLucroDividendos
                         case 5:
                             IDistribuicaoLucroGeradaValorTransfBco[] transfBco = (IDistribuicaoLucroGeradaValorTransfBco[])item.Detalhamento;
                             //Insere os dados detalhados do tipo transferencias bancárias
-                            tasks.Add(Task.Run(() =>
+                            tasks.Add(ExecutarSincrono(() =>
                             {
                                 try
                                 {
 
-                                    InserirLista(transfBco.Select(x => { x.Iddlgv_dlgvt = id; return x; }).ToArray());
+                                    repository.InserirLista(transfBco.Select(x => { x.Iddlgv_dlgvt = id; return x; }).ToArray());
                                 }
                                 catch (Exception ex)
                                 {
@@ -465,12 +463,12 @@ namespace UAU.Pagamentos.DistribuicaoLucroDividendos
                         case 6:
                             IDistribuicaoLucroGeradaValorDistrato[] distrato = (IDistribuicaoLucroGeradaValorDistrato[])item.Detalhamento;
                             //Insere os dados detalhados do tipo distrato
-                            tasks.Add(Task.Run(() =>
+                            tasks.Add(ExecutarSincrono(() =>
                             {
                                 try
                                 {
 
-                                    InserirLista(distrato.Select(x => { x.Iddlgv_dlgvd = id; return x; }).ToArray());
+                                    repository.InserirLista(distrato.Select(x => { x.Iddlgv_dlgvd = id; return x; }).ToArray());
                                 }
                                 catch (Exception ex)
                                 {
@@ -484,11 +482,11 @@ namespace UAU.Pagamentos.DistribuicaoLucroDividendos
                             {
                                 IDistribuicaoLucroGeradaValorRecebePgtoDiv[] recebePgtoDiv = (IDistribuicaoLucroGeradaValorRecebePgtoDiv[])item.Detalhamento;
                                 //Insere os dados detalhados do tipo recebimento de pagamentos
-                                tasks.Add(Task.Run(() =>
+                                tasks.Add(ExecutarSincrono(() =>
                                 {
                                     try
                                     {
-                                        InserirLista(recebePgtoDiv.Select(x => { x.Iddlgv_dlgvr = id; return x; }).ToArray());
+                                        repository.InserirLista(recebePgtoDiv.Select(x => { x.Iddlgv_dlgvr = id; return x; }).ToArray());
                                     }
                                     catch (Exception ex)
                                     {
@@ -500,11 +498,11 @@ namespace UAU.Pagamentos.DistribuicaoLucroDividendos
                             {
                                 IDistribuicaoLucroGeradaValorProcesso[] processo = (IDistribuicaoLucroGeradaValorProcesso[])item.Detalhamento;
                                 //Insere os dados detalhados do tipo processo de pagamento
-                                tasks.Add(Task.Run(() =>
+                                tasks.Add(ExecutarSincrono(() =>
                                 {
                                     try
                                     {
-                                        InserirLista(processo.Select(x => { x.Iddlgv_dlgvp = id; return x; }).ToArray());
+                                        repository.InserirLista(processo.Select(x => { x.Iddlgv_dlgvp = id; return x; }).ToArray());
                                     }
                                     catch (Exception ex)
                                     {
@@ -516,13 +514,12 @@ namespace UAU.Pagamentos.DistribuicaoLucroDividendos
                     }
                     //Insere os dados do valor para os sócios caso exista
                     IDistribuicaoLucroGeradaValorDespSocio[] despesaSocios = (IDistribuicaoLucroGeradaValorDespSocio[])item.Socio;
-                    tasks.Add(Task.Run(() =>
+                    tasks.Add(ExecutarSincrono(() =>
                     {
                         try
                         {
                             // This call goes straight to the shared repository, so it runs inside
-                            // the outer unit of work from a worker thread. The other detail
-                            // inserts go through InserirLista and get a unit of work of their own.
+                            // the outer unit of work, like the other detail inserts.
                             repository.InserirLista(despesaSocios.Select(x => { x.Iddlgv_dlgvd = id; return x; }).ToArray());
                         }
                         catch (Exception ex)
@@ -550,6 +547,13 @@ namespace UAU.Pagamentos.DistribuicaoLucroDividendos
             }
 
             return id_dlg;
+        }
+
+        private static Task ExecutarSincrono(Action acao)
+        {
+            var tarefa = new Task(acao);
+            tarefa.RunSynchronously();
+            return tarefa;
         }
 
         public List<string> ListarSociosContratoEspecial(short empresa, int numContrato)
