@@ -51,8 +51,8 @@ namespace Talledex.UAU.Anexos.Services.Factory
 
         private bool IsNumerico(string strNumber)
         {
-            Regex objNotNumberPattern = new Regex("[0-9]");
-            return objNotNumberPattern.IsMatch(strNumber);
+            int numero;
+            return int.TryParse(strNumber, out numero);
         }
 
         /// <summary>
