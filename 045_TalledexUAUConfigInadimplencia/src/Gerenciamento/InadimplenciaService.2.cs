@@ -211,12 +211,12 @@ namespace Talledex.UAU.ConfigInadimplencia.Gerenciamento
 
                         IResultValue<bool> res = repositorio.BaixarManualmente(negativacao);
 
-                        // novaInstancia is passed as false, so the control removal runs in a unit
-                        // of work from SqlNewUnitOfWork(false) while this transaction is open. Per
+                        // novaInstancia is passed as true, so the control removal runs in a unit
+                        // of work from SqlNewUnitOfWork(true) while this transaction is open. Per
                         // that method's own note, a true value is meant for calls from inside
                         // another unit of work.
                         BaixarManualmenteControle(negativacao.Empresa_spc, negativacao.Obra_spc, negativacao.NumVen_spc,
-                            negativacao.NumParc_spc, negativacao.NumParcGer_spc, negativacao.TipoPar_spc, false);
+                            negativacao.NumParc_spc, negativacao.NumParcGer_spc, negativacao.TipoPar_spc, true);
 
                         uow.Commit();
 
