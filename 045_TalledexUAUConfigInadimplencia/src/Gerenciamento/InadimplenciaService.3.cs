@@ -68,6 +68,7 @@ namespace Talledex.UAU.ConfigInadimplencia.Gerenciamento
                                                                            equals new { Empresa = short.Parse(empObrJoin.codigo_emp.ToString()), Obra = empObrJoin.obra_emp }
                                                                select parcEmAtraso)
                                                         .ToList();
+                            parcelasEmAtraso = resultParcelasEmAtrasoPorFiltro;
                         }
 
                         if (regraDeParticipacao.NaoParticipa.EmpObra != null && regraDeParticipacao.NaoParticipa.EmpObra.Any())
@@ -106,6 +107,7 @@ namespace Talledex.UAU.ConfigInadimplencia.Gerenciamento
                                                                            equals new { Empresa = short.Parse(venda.Empresa_ven.ToString()), Obra = venda.Obra_Ven, Venda = venda.Num_Ven }
                                                                select parcEmAtraso)
                                                          .ToList();
+                            parcelasEmAtraso = resultParcelasEmAtrasoPorFiltro;
                         }
 
                         if (regraDeParticipacao.NaoParticipa.Venda != null && regraDeParticipacao.NaoParticipa.Venda.Any())
@@ -138,6 +140,7 @@ namespace Talledex.UAU.ConfigInadimplencia.Gerenciamento
                                                                            equals tipoParcJoin.Tipo_par
                                                                select parcEmAtraso)
                                                          .ToList();
+                            parcelasEmAtraso = resultParcelasEmAtrasoPorFiltro;
                         }
 
                         if (regraDeParticipacao.NaoParticipa.TipoParcela != null && regraDeParticipacao.NaoParticipa.TipoParcela.Any())
@@ -170,6 +173,7 @@ namespace Talledex.UAU.ConfigInadimplencia.Gerenciamento
                                                                            equals produtoJoin.NumProd_psc
                                                                select parcEmAtraso)
                                                          .ToList();
+                            parcelasEmAtraso = resultParcelasEmAtrasoPorFiltro;
                         }
 
                         if (regraDeParticipacao.NaoParticipa.Produto != null && regraDeParticipacao.NaoParticipa.Produto.Any())
@@ -202,6 +206,7 @@ namespace Talledex.UAU.ConfigInadimplencia.Gerenciamento
                                                                            equals int.Parse(categProdJoin.Codigo_cger)
                                                                select parcEmAtraso)
                                                          .ToList();
+                            parcelasEmAtraso = resultParcelasEmAtrasoPorFiltro;
                         }
 
                         if (regraDeParticipacao.NaoParticipa.CategProduto != null && regraDeParticipacao.NaoParticipa.CategProduto.Any())
@@ -232,10 +237,11 @@ namespace Talledex.UAU.ConfigInadimplencia.Gerenciamento
                             // together.
                             resultParcelasEmAtrasoPorFiltro = (from parcEmAtraso in parcelasEmAtraso
                                                                join padraoCob in regraDeParticipacao.Participa.PadraoCobranca.ToList()
-                                                                   on new { Empresa = parcEmAtraso.Empresa_prc, Num = parcEmAtraso.NumPcb_prc.Value }
-                                                                           equals new { Empresa = short.Parse(padraoCob.Empresa_pcb.ToString()), Num = padraoCob.Num_pcb }
+                                                                   on new { Empresa = parcEmAtraso.Empresa_prc, Num = (object)parcEmAtraso.NumPcb_prc }
+                                                                           equals new { Empresa = short.Parse(padraoCob.Empresa_pcb.ToString()), Num = (object)padraoCob.Num_pcb }
                                                                select parcEmAtraso)
                                                          .ToList();
+                            parcelasEmAtraso = resultParcelasEmAtrasoPorFiltro;
                         }
 
                         if (regraDeParticipacao.NaoParticipa.PadraoCobranca != null && regraDeParticipacao.NaoParticipa.PadraoCobranca.Any())
@@ -243,8 +249,8 @@ namespace Talledex.UAU.ConfigInadimplencia.Gerenciamento
                             deveConsiderarPadraoCobrNoFiltro = true;
                             resultParcelasEmAtrasoPorFiltro = (from parcEmAtraso in parcelasEmAtraso
                                                                join padraoCob in regraDeParticipacao.NaoParticipa.PadraoCobranca.ToList()
-                                                                   on new { Empresa = parcEmAtraso.Empresa_prc, Num = parcEmAtraso.NumPcb_prc.Value }
-                                                                           equals new { Empresa = short.Parse(padraoCob.Empresa_pcb.ToString()), Num = padraoCob.Num_pcb }
+                                                                   on new { Empresa = parcEmAtraso.Empresa_prc, Num = (object)parcEmAtraso.NumPcb_prc }
+                                                                           equals new { Empresa = short.Parse(padraoCob.Empresa_pcb.ToString()), Num = (object)padraoCob.Num_pcb }
                                                                            into padraoGroupJoin
                                                                where padraoGroupJoin.Count() == 0
                                                                select parcEmAtraso)
@@ -272,7 +278,7 @@ namespace Talledex.UAU.ConfigInadimplencia.Gerenciamento
                                 // delimiters keep code 1 from matching inside code 12.
                                 if (parcelasEmAtraso.Any(p => p.StatusCobranca_Ven.Contains($"-{status.Codigo_stc}-")))
                                 {
-                                    resultParcelasEmAtrasoPorFiltro.AddRange(parcelasEmAtraso.Where(p => p.StatusCobranca_Ven.Contains($"-{status.Codigo_stc}-")).ToList());
+                                    resultParcelasEmAtrasoPorFiltro.AddRange(parcelasEmAtraso.Where(p => p.StatusCobranca_Ven.Contains($"-{status.Codigo_stc}-") && !resultParcelasEmAtrasoPorFiltro.Contains(p)).ToList());
                                 }
                             }
                             parcelasEmAtraso = resultParcelasEmAtrasoPorFiltro;
@@ -310,6 +316,7 @@ namespace Talledex.UAU.ConfigInadimplencia.Gerenciamento
                                                                            equals pes.cod_pes
                                                                select parcEmAtraso)
                                                          .ToList();
+                            parcelasEmAtraso = resultParcelasEmAtrasoPorFiltro;
                         }
 
                         if (regraDeParticipacao.NaoParticipa.Pessoa != null && regraDeParticipacao.NaoParticipa.Pessoa.Any())
@@ -342,6 +349,7 @@ namespace Talledex.UAU.ConfigInadimplencia.Gerenciamento
                                                                            equals categPessoa.Codigo_cger
                                                                select parcEmAtraso)
                                                          .ToList();
+                            parcelasEmAtraso = resultParcelasEmAtrasoPorFiltro;
                         }
 
                         if (regraDeParticipacao.NaoParticipa.CategPessoas != null && regraDeParticipacao.NaoParticipa.CategPessoas.Any())
@@ -365,9 +373,9 @@ namespace Talledex.UAU.ConfigInadimplencia.Gerenciamento
                     bool deveConsiderarQualificacaoNoFiltro = false;
                     if (regraDeParticipacao.Participa.Qualificacao != null || regraDeParticipacao.NaoParticipa.Qualificacao != null)
                     {
-                        // Unlike the other criteria, qualification builds a fresh result list and
-                        // fills it by appending, so inclusion and exclusion results add up instead
-                        // of replacing each other.
+                        // Qualification builds a fresh result list; included codes append each
+                        // matching instalment once, and excluded codes then narrow what inclusion
+                        // left.
                         resultParcelasEmAtrasoPorFiltro = new List<IParcelaEmAtrasoDTO>();
 
                         if (regraDeParticipacao.Participa.Qualificacao != null && regraDeParticipacao.Participa.Qualificacao.Any())
@@ -379,37 +387,39 @@ namespace Talledex.UAU.ConfigInadimplencia.Gerenciamento
                             // only when it equals 1.
                             if (regraDeParticipacao.Participa.Qualificacao.Any(q => q.Codigo == 1))
                             {
-                                // Appending one range per code means an instalment whose person
-                                // has several listed flags is added once for each of them.
-                                resultParcelasEmAtrasoPorFiltro.AddRange(parcelasEmAtraso.Where(p => p.Funcionario_Pes == 1).ToList());
+                                // Appending one range per code skips instalments already added,
+                                // so a person with several listed flags appears only once.
+                                resultParcelasEmAtrasoPorFiltro.AddRange(parcelasEmAtraso.Where(p => p.Funcionario_Pes == 1 && !resultParcelasEmAtrasoPorFiltro.Contains(p)).ToList());
                             }
                             if (regraDeParticipacao.Participa.Qualificacao.Any(q => q.Codigo == 2))
                             {
-                                resultParcelasEmAtrasoPorFiltro.AddRange(parcelasEmAtraso.Where(p => p.Cliente_pes == 1).ToList());
+                                resultParcelasEmAtrasoPorFiltro.AddRange(parcelasEmAtraso.Where(p => p.Cliente_pes == 1 && !resultParcelasEmAtrasoPorFiltro.Contains(p)).ToList());
                             }
                             if (regraDeParticipacao.Participa.Qualificacao.Any(q => q.Codigo == 3))
                             {
-                                resultParcelasEmAtrasoPorFiltro.AddRange(parcelasEmAtraso.Where(p => p.Fornecedor_pes == 1).ToList());
+                                resultParcelasEmAtrasoPorFiltro.AddRange(parcelasEmAtraso.Where(p => p.Fornecedor_pes == 1 && !resultParcelasEmAtrasoPorFiltro.Contains(p)).ToList());
                             }
+                            parcelasEmAtraso = resultParcelasEmAtrasoPorFiltro;
                         }
 
                         if (regraDeParticipacao.NaoParticipa.Qualificacao != null && regraDeParticipacao.NaoParticipa.Qualificacao.Any())
                         {
                             deveConsiderarQualificacaoNoFiltro = true;
+                            resultParcelasEmAtrasoPorFiltro = parcelasEmAtraso;
 
                             // An excluded code keeps the instalments whose flag is anything other
                             // than 1, which includes values other than 0.
                             if (regraDeParticipacao.NaoParticipa.Qualificacao.Any(q => q.Codigo == 1))
                             {
-                                resultParcelasEmAtrasoPorFiltro.AddRange(parcelasEmAtraso.Where(p => p.Funcionario_Pes != 1).ToList());
+                                resultParcelasEmAtrasoPorFiltro = resultParcelasEmAtrasoPorFiltro.Where(p => p.Funcionario_Pes != 1).ToList();
                             }
                             if (regraDeParticipacao.NaoParticipa.Qualificacao.Any(q => q.Codigo == 2))
                             {
-                                resultParcelasEmAtrasoPorFiltro.AddRange(parcelasEmAtraso.Where(p => p.Cliente_pes != 1).ToList());
+                                resultParcelasEmAtrasoPorFiltro = resultParcelasEmAtrasoPorFiltro.Where(p => p.Cliente_pes != 1).ToList();
                             }
                             if (regraDeParticipacao.NaoParticipa.Qualificacao.Any(q => q.Codigo == 3))
                             {
-                                resultParcelasEmAtrasoPorFiltro.AddRange(parcelasEmAtraso.Where(p => p.Fornecedor_pes != 1).ToList());
+                                resultParcelasEmAtrasoPorFiltro = resultParcelasEmAtrasoPorFiltro.Where(p => p.Fornecedor_pes != 1).ToList();
                             }
                         }
                         if (resultParcelasEmAtrasoPorFiltro != null && deveConsiderarQualificacaoNoFiltro)
