@@ -1,11 +1,13 @@
 // The processes an envelope is linked to, as the signed document's comments read them (054 DocumentosEnvelopesService,
 // found through the unit of work), on the stand-in; an integration and its settings saved by 054 DocumentosDigitaisService,
-// new ones inserted with their new number and numbered ones updated.
+// new ones inserted with their new number and numbered ones updated; the
+// envelopes of one code as 020 DocumentosDigitaisIntegracao lists them.
 using System.Data;
 using System.Data.SqlClient;
 using System.Linq;
 using Talledex.UAU.Dal.Contracts;
 using Talledex.UAU.Dal.Contracts.Services;
+using Talledex.UAU.DocumentosDigitais;
 using Xunit;
 
 namespace Backend.Tests
@@ -89,6 +91,19 @@ namespace Backend.Tests
                 DataTable envelopes = uow.NewService<IDocumentosEnvelopesService>().ConsultarDocumentosEnviados(null, IsGestao: true, listProcSemPerm: "7");
                 Assert.Equal(new[] { 45001 }, envelopes.AsEnumerable().Select(r => (int)r["num_envelope"]).Where(n => n >= 45000));
             }
+        }
+
+        [Fact]
+        public void TheEnvelopesAskedByCodeAreOnlyTheEnvelopeOfThatCode()
+        {
+            using (var c = _db.Open())
+            using (var cmd = new SqlCommand(
+                "INSERT INTO Envelopes (Num_env, DataCad_env, Descricao_env, Status_env) VALUES (45101, '2024-03-01', 'Pedido', 1) " +
+                "INSERT INTO Envelopes (Num_env, DataCad_env, Descricao_env, Status_env) VALUES (45102, '2024-03-01', 'Outro', 1)", c))
+                cmd.ExecuteNonQuery();
+
+            var envelopes = new DocumentosDigitaisIntegracao().ConsultarEnvelopesDeDocumentos(codigoDoEnvelope: 45101);
+            Assert.Equal(new[] { 45101 }, envelopes.Select(e => e.Id));
         }
     }
 }
