@@ -147,6 +147,20 @@ Public Class JanelasTests
     End Sub
 
     <Fact>
+    Public Sub VelraVio_EXEC_MOD_atualiza_so_a_constante_de_nome_inteiro()
+        ' A longer constant whose name starts with the module's (or the beta one's), listed first, keeps its value.
+        Dim programa = VelraVioComComponentes()
+        File.WriteAllText(Path.Combine(programa, "Versao.bas"), "Public Const VersaoBetaTeste As Boolean = False" & vbCrLf & "Public Const VersaoBeta As Boolean = False" & vbCrLf &
+            "Public Const VersaoMod10 = ""9.9.9""" & vbCrLf & "Public Const VersaoMod1 = ""1.0.5""" & vbCrLf)
+        Rodar(programa, Path.Combine(programa, "VelraVio.exe"), "/EXEC:MOD /BETA")
+        Dim versao = File.ReadAllText(Path.Combine(programa, "Versao.bas"))
+        Assert.Contains("Public Const VersaoBetaTeste As Boolean = False", versao)
+        Assert.Contains("Public Const VersaoBeta As Boolean = True", versao)
+        Assert.Contains("Public Const VersaoMod10 = ""9.9.9""", versao)
+        Assert.Contains("Public Const VersaoMod1 = ""01.00.06""", versao)
+    End Sub
+
+    <Fact>
     Public Sub VelraVio_interrogacao_mostra_a_legenda_e_nao_compila()
         Dim programa = VelraVioComComponentes()
         ' The legend goes to the output and to a message box, which the program waits on before it ends.
