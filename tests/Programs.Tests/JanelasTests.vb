@@ -113,6 +113,14 @@ Public Class JanelasTests
     End Sub
 
     <Fact>
+    Public Sub VelraVio_erro_de_compilacao_leva_a_saida_inteira_do_MSBuild()
+        ' The stand-in's output has no "(CoreCompile destino) ->" marker, so the error carries all of it.
+        Dim programa = VelraVioComComponentes()
+        Rodar(programa, Path.Combine(programa, "VelraVio.exe"), "/EXEC:Exemplo")
+        Assert.Contains("MSBuild stand-in: no MSBuild.exe is available here", File.ReadAllText(Path.Combine(programa, "LogErros.txt")))
+    End Sub
+
+    <Fact>
     Public Sub VelraVio_EXEC_NET_e_EXEC_FIX_separam_os_componentes_de_versao_fixa()
         Dim programa = VelraVioComComponentes()
         ' NET takes the next version of each .NET component whose version is not fixed.
