@@ -7,15 +7,12 @@ namespace Talledex.UAU.Cobranca.Services.Modelos.PIX.Itau.ObjetoDeValor
         public string cnpj { get; set; }
 
         /// <summary>
-        /// Requires both cpf (11) and cnpj (14) to be set and of full length, and nome at most 200;
-        /// a null field throws.
+        /// Requires cpf (11) or cnpj (14) to be set and of full length, and nome at most 200;
+        /// a null nome throws.
         /// </summary>
         public bool IsValido()
         {
-            if (this.cpf.Length != 11)
-                return false;
-
-            if (this.cnpj.Length != 14)
+            if (this.cpf?.Length != 11 && this.cnpj?.Length != 14)
                 return false;
 
             if (this.nome.Length > 200)

@@ -6,15 +6,12 @@ namespace Talledex.UAU.Cobranca.Services.Modelos.PIX.Itau.ObjetoDeValor
         public string nome { get; set; }
         public string cnpj { get; set; }
         /// <summary>
-        /// Passes only when cpf has exactly 11 characters, cnpj has exactly 14, and nome is at most
-        /// 200; a null field throws.
+        /// Passes when cpf has exactly 11 characters or cnpj has exactly 14, and nome is at most
+        /// 200; a null nome throws.
         /// </summary>
         public bool IsValido()
         {
-            if (this.cpf.Length != 11)
-                return false;
-
-            if (this.cnpj.Length != 14)
+            if (this.cpf?.Length != 11 && this.cnpj?.Length != 14)
                 return false;
 
             if (this.nome.Length > 200)
