@@ -186,8 +186,9 @@ namespace Talledex.UAU.Cobranca.Services.Configuracoes
             log.Chave_ev = $"{padrao.Parametro.Empresa_Ppc}-{padrao.Parametro.Banco_Ppc}/{padrao.Parametro.Conta_Ppc}_{padrao.Parametro.Chave_Ppc}";
             log.Objeto_ev = "Resposta"+nomeBanco;
             // Date keeps only the day part; the full timestamp goes to the hour field.
-            log.Data_ev = new DateTime(DateTime.Now.Year, DateTime.Now.Month, DateTime.Now.Day);
-            log.Hora_ev = DateTime.Now;
+            DateTime agora = DateTime.Now;
+            log.Data_ev = new DateTime(agora.Year, agora.Month, agora.Day);
+            log.Hora_ev = agora;
             log.Evento_ev = evento.TratarDescricao();
             log.Origem_ev = origem.TratarDescricao();
             log.Descricao_ev = resposta;
@@ -313,8 +314,9 @@ namespace Talledex.UAU.Cobranca.Services.Configuracoes
             {
                 log.Chave_ev = $"{padrao.Parametro.Empresa_Ppc}-{padrao.Parametro.Banco_Ppc}/{padrao.Parametro.Conta_Ppc}_{padrao.Parametro.Chave_Ppc}";
                 log.Objeto_ev = "RespostaItau";
-                log.Data_ev = new DateTime(DateTime.Now.Year, DateTime.Now.Month, DateTime.Now.Day);
-                log.Hora_ev = DateTime.Now;
+                DateTime agora = DateTime.Now;
+                log.Data_ev = new DateTime(agora.Year, agora.Month, agora.Day);
+                log.Hora_ev = agora;
                 log.Evento_ev = evento.TratarDescricao();
                 log.Origem_ev = origem.TratarDescricao();
                 log.Descricao_ev = resposta;

@@ -110,8 +110,9 @@ namespace Talledex.UAU.Cobranca.Services.Configuracoes.Abc
             log.Objeto_ev = "RepostaAbc";
             // Date and time are kept apart: the date field holds only the calendar day at
             // midnight.
-            log.Data_ev = new DateTime(DateTime.Now.Year, DateTime.Now.Month, DateTime.Now.Day);
-            log.Hora_ev = DateTime.Now;
+            DateTime agora = DateTime.Now;
+            log.Data_ev = new DateTime(agora.Year, agora.Month, agora.Day);
+            log.Hora_ev = agora;
             log.Evento_ev = evento.TratarDescricao();
             log.Origem_ev = origem.TratarDescricao();
             log.Descricao_ev = resposta;
