@@ -23,7 +23,7 @@ namespace Talledex.UAU.Cobranca.Services
 
 			ServicePointManager.Expect100Continue = true;
 			//para .NET 4.5 e versões anteriores
-			ServicePointManager.SecurityProtocol = SecurityProtocolType.Ssl3 | SecurityProtocolType.Tls | SecurityProtocolType.Tls12;
+			ServicePointManager.SecurityProtocol = SecurityProtocolType.Tls12;
 
 			var client = new RestClient("https://platform.example/t/tenant.example/bridge/1.0/anonymous/rest/erpx_bnk/wizard/actions/registerBankingConsent");
 
