@@ -995,7 +995,7 @@ namespace Talledex.UAU.Cobranca.Services.Servicos.BoletoDigital.Santander
 
         /// <summary>
         /// Lists slips settled (LIQUIDADO) on the single date movimentacao, fetching 50 per page.
-        /// Errors are not thrown: the list returns whatever was collected before the failure.
+        /// An exception during the query is rethrown to the caller.
         /// </summary>
         public List<RespostaCobrancaBoletoDigital> ConsultarCobranca(int page, string conta, DateTime movimentacao)
         {
@@ -1091,6 +1091,7 @@ namespace Talledex.UAU.Cobranca.Services.Servicos.BoletoDigital.Santander
             catch (Exception)
             {
                 resultado.Sucesso = false;
+                throw;
             }
             return listaResposta;
         }
