@@ -21,4 +21,20 @@ Public Class BoletosTests
         Dim boleto = boletos.Rows.Cast(Of DataRow)().Single()
         Assert.Equal("0900 Itau Bloco", String.Join(" ", boleto("NossoNum_Bol"), boleto("Nome_banco"), boleto("Descr_obr")))
     End Sub
+
+    ''' <summary>
+    ''' A booklet of a digital intermediary's slips that the intermediary does not give (none answers here: no address is
+    ''' set) stands in the reprint summary of GerBoleto.ImprimirCarneIntermediario as a failure of its company.
+    ''' </summary>
+    <Fact>
+    Public Sub CarneDoIntermediarioQueNaoVemConstaComoFalhaNoResumo()
+        _banco.Executar("INSERT INTO IntermediarioDigitalCob (Empresa_pcb, Num_pcb, NumIntermediario_idc) VALUES (46100, 7, 1)")
+        _banco.Executar("INSERT INTO IntermediarioDigitalCobCredenciamento (Id_idc, Chave_idcc, Valor_idcc) SELECT Id_idc, 'chave', 'k46100' FROM IntermediarioDigitalCob WHERE Empresa_pcb = 46100")
+        _banco.Executar("INSERT INTO IntermediarioDigitalCobCredenciamento (Id_idc, Chave_idcc, Valor_idcc) SELECT Id_idc, 'credencial', 'c46100' FROM IntermediarioDigitalCob WHERE Empresa_pcb = 46100")
+
+        Dim resumo As String = Nothing
+        Call New Talledex.UAU.Comp.Boletos.GerBoleto().ImprimirCarneIntermediario("46100|Eva|1||||||7|Empresa 46100|B4610|46101||946100", IO.Path.GetTempPath(), resumo)
+
+        Assert.Contains("Falha - Empresa: Empresa 46100", resumo)
+    End Sub
 End Class
