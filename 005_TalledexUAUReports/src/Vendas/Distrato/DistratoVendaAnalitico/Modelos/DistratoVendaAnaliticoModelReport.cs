@@ -229,9 +229,9 @@ namespace Talledex.UAU.Reports.Vendas.Distrato.DistratoVendaAnalitico.Modelos
         {
             get { return this.RetornaDecimal(RowInterna["Valor_Prc"]); }
         }
-        public Int32 ValDescontoCusta_Prc
+        public Decimal ValDescontoCusta_Prc
         {
-            get { return this.RetornaInt(RowInterna["ValDescontoCusta_Prc"]); }
+            get { return this.RetornaDecimal(RowInterna["ValDescontoCusta_Prc"]); }
         }
         public Decimal TotParc_Prc
         {
