@@ -44,5 +44,26 @@ namespace Backend.Tests
                 Assert.False(service.ConsultaVendaComDataCadastroMaior(24100, "OB241", 24104, 24102, 2, "2024-01-10 00:00:00.000"));
             }
         }
+
+        /// <summary>
+        /// Removing the payment-process link of a cost instalment answers true when the link was there, and
+        /// false once it is gone.
+        /// </summary>
+        [Fact]
+        public void RemovingThePaymentProcessLinkOfAnInstalmentAnswersWhetherOneWasRemoved()
+        {
+            using (var c = _db.Open())
+            using (var cmd = new SqlCommand(
+                "CREATE TABLE VincCustasParcProc (EmpresaCus_vcp SMALLINT, ObraCus_vcp VARCHAR(5), NumVendCus_vcp INT, TipoParcCus_vcp VARCHAR(3), NumParcCus_vcp INT, NumParcGerCus_vcp INT) " +
+                "INSERT INTO VincCustasParcProc VALUES (24200, 'OB242', 24201, 'C', 1, 1)", c))
+                cmd.ExecuteNonQuery();
+
+            using (IUauSqlUnitOfWork uow = UauUnitOfWorkEx.SqlNewUnitOfWork())
+            {
+                var service = uow.NewService<IGerenciamentoCustasService>();
+                Assert.True(service.ExcluirProcessoPagamentoCusta(24200, "OB242", 24201, 1, 1, "C"));
+                Assert.False(service.ExcluirProcessoPagamentoCusta(24200, "OB242", 24201, 1, 1, "C"));
+            }
+        }
     }
 }
