@@ -37,9 +37,13 @@ namespace Talledex.UAU.AppService.Core.Extensions
     /// <param name="value">Enum</param>
     public static T GetAttribute<T>(this Enum value) where T : Attribute
     {
-      // The member is found through ToString(). A value not defined in the enum has no member, and
-      // indexing [0] then throws IndexOutOfRangeException.
-      object[] CustomAttributes = value.GetType().GetMember(value.ToString())[0].GetCustomAttributes(typeof(T), false);
+      // The member is found through ToString(). A value not defined in the enum has no member and
+      // gives null.
+      var membros = value.GetType().GetMember(value.ToString());
+      if (membros.Length == 0)
+        return null;
+
+      object[] CustomAttributes = membros[0].GetCustomAttributes(typeof(T), false);
 
       return CustomAttributes.Length == 0 ? null : (T)CustomAttributes[0];
     }
