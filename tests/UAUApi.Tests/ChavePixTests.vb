@@ -62,7 +62,7 @@ Public Class ChavePixTests
 
     ''' <summary>
     ''' Each key type is checked by its format before it is stored: a phone of digits only, an e-mail with user and domain,
-    ''' a CPF or CNPJ (mask allowed) whose check digits agree, not one digit repeated, and a random key of at most 36 characters; a refused key is
+    ''' a CPF or CNPJ (mask allowed) whose check digits agree, not one digit repeated, and a random key of 36 characters; a refused key is
     ''' answered with its type's message and not stored.
     ''' </summary>
     <Fact>
@@ -103,6 +103,26 @@ Public Class ChavePixTests
         Assert.Matches("^400 .*b26011@exemplo.com j. est. cadastrada para esse CPF/CNPJ", cadastrar("26011000001", "b26011@exemplo.com"))
         Assert.Matches("^200 .*CPF/CNPJ n.o foi encontrado", cadastrar("26019000001", "c26019@exemplo.com"))
         Assert.Equal(2, CInt(api.Executar("SELECT COUNT(*) FROM PessoaChavePix WHERE Chave_pespix LIKE '%2601_@exemplo.com'")))
+    End Sub
+
+    ''' <summary>
+    ''' A new random key is stored only with its 36 characters: one of 35 is refused with its type's message; a shorter one
+    ''' already stored is still removed.
+    ''' </summary>
+    <Fact>
+    Public Sub ChaveAleatoriaSoEGravadaComTrintaESeisCaracteres()
+        api.Permitir("FIPIXPGTO")
+        api.Executar("INSERT INTO Pessoas (Cod_pes, Nome_pes, Cpf_pes) VALUES (26030, 'Pix 26030', '26030000001')")
+        api.Executar("INSERT INTO PessoaChavePix (CodPes_pespix, TipoChave_pespix, Chave_pespix, AtInat_pespix, Padrao_pespix) VALUES (26030, 4, 'aleatoria26030', 1, 0)")
+        Dim cadastrar = Function(chave As String)
+                            Dim resposta = Enviar("Cadastrar", "{""cpfCnpj"":""26030000001"",""chavePix"":""" & chave & """,""tipoChavePix"":4,""chavePixPadrao"":0,""ativoInativo"":1}")
+                            Return $"{CInt(resposta.StatusCode)} {resposta.Content.ReadAsStringAsync().Result}"
+                        End Function
+
+        Assert.Equal(HttpStatusCode.OK, Enviar("Deletar", "{""cpfCnpj"":""26030000001"",""chavePix"":""aleatoria26030"",""tipoChavePix"":4}").StatusCode)
+        Assert.Matches("^400 .*Verifique se a CHAVE ALEAT", cadastrar("2603000a-0000-4000-8000-00000000000"))
+        Assert.StartsWith("201", cadastrar("2603000a-0000-4000-8000-000000000001"))
+        Assert.Equal("2603000a-0000-4000-8000-000000000001", api.Executar("SELECT Chave_pespix FROM PessoaChavePix WHERE CodPes_pespix = 26030"))
     End Sub
 
     Private Function Enviar(rota As String, json As String) As HttpResponseMessage
