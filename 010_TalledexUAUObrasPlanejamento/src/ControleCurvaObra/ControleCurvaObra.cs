@@ -288,12 +288,12 @@ namespace Talledex.UAU.Obras.Planejamento.ControleCurvaObra
                             var projecoesPorObra = projecoesArquivo.GroupBy(x => new { x.Empresa, x.Obra }).ToList();
                             foreach (var obra in projecoesPorObra)
                             {
-                                // Only digits are accepted before short.Parse. The pattern also
+                                // Only digits are accepted before short.TryParse. The pattern also
                                 // allows an empty string, but extraction already drops blank
                                 // company codes.
-                                if (ExpressaoValida(obra.Key.Empresa, "^[0-9]*$") && short.TryParse(obra.Key.Empresa, out _))
+                                if (ExpressaoValida(obra.Key.Empresa, "^[0-9]*$") && short.TryParse(obra.Key.Empresa, out var codigoEmpresa))
                                 {
-                                    if (UAUPermissao.ValidarPermissaoSemAlerta(short.Parse(obra.Key.Empresa), obra.Key.Obra, "OBCURVAOBRA", PermissaoAcesso.PermiteAutorizar))
+                                    if (UAUPermissao.ValidarPermissaoSemAlerta(codigoEmpresa, obra.Key.Obra, "OBCURVAOBRA", PermissaoAcesso.PermiteAutorizar))
                                     {
                                         // Its value is replaced by TryParse below. It is later the
                                         // cut-off for the months counted as already past.
@@ -485,9 +485,9 @@ namespace Talledex.UAU.Obras.Planejamento.ControleCurvaObra
                             var projecoesPorObra = projecoesArquivo.GroupBy(x => new { x.Empresa, x.Obra }).ToList();
                             foreach (var obra in projecoesPorObra)
                             {
-                                if (ExpressaoValida(obra.Key.Empresa, "^[0-9]*$") && short.TryParse(obra.Key.Empresa, out _))
+                                if (ExpressaoValida(obra.Key.Empresa, "^[0-9]*$") && short.TryParse(obra.Key.Empresa, out var codigoEmpresa))
                                 {
-                                    if (UAUPermissao.ValidarPermissaoSemAlerta(short.Parse(obra.Key.Empresa),
+                                    if (UAUPermissao.ValidarPermissaoSemAlerta(codigoEmpresa,
                                         obra.Key.Obra, "OBCURVAOBRA", PermissaoAcesso.PermiteAutorizar))
                                     {
                                         // Only existing projections can be updated. A site with no
@@ -657,10 +657,6 @@ namespace Talledex.UAU.Obras.Planejamento.ControleCurvaObra
                 mensagem.AppendLine(" - O valor do percentual " + percentualArquivo + " do mês " + mesArquivo + " da empresa " + empresaArquivo +
                     " e obra " + obraArquivo + ", não é uma cadeia de caracteres válida.");
                 temSucesso = false;
-            }
-            else
-            {
-               percentual = decimal.Parse(percentualArquivo);
             }
 
             // Company 0 skips the projection checks, and the row is treated as valid unless the
