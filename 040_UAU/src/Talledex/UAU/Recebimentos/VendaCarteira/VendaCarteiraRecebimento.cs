@@ -84,7 +84,6 @@ namespace Talledex.UAU.Recebimentos.VendaCarteira
                             item.Empresa_vcr);
                 });
 
-                List<Task> taskList = new List<Task>();
                 // Each delete takes an array of sale ids. A one-element array lets the same
                 // repository calls that Deletar uses handle a single sale.
                 var id_vc = new[] { vc.Id_vc };
@@ -97,11 +96,6 @@ namespace Talledex.UAU.Recebimentos.VendaCarteira
                     repository.ExcluirVendaCarteiraReceberRecebidaPorIdVc(id_vc, false);
 
                 repository.ExcluirVendaCarteiraFIDCPorIdVc(id_vc);
-
-                // All deletes must finish before the inserts below. Otherwise new rows could be
-                // removed by a delete that is still running.
-                Task.WaitAll(taskList.ToArray());
-                taskList.Clear();
 
                 repository.InserirLista(vco.ToArray());
                 repository.InserirLista(vcc.ToArray());
@@ -314,7 +308,6 @@ namespace Talledex.UAU.Recebimentos.VendaCarteira
         {
             using (IUauSqlUnitOfWork unitOfWork = UAU.Dal.Contracts.UauUnitOfWorkEx.SqlNewUnitOfWork())
             {
-                List<Task> taskList = new List<Task>();
                 var repository = unitOfWork.NewService<IVendaCarteiraRecebimentoService>();
 
                 unitOfWork.Begin();
@@ -333,9 +326,6 @@ namespace Talledex.UAU.Recebimentos.VendaCarteira
                 // passes false. The flag changes how the repository treats those rows.
                 repository.ExcluirVendaCarteiraReceberRecebidaPorIdVc(id_vcs.ToArray(), true);
                 repository.ExcluirVendaCarteiraFIDCPorIdVc(id_vcs.ToArray());
-
-                Task.WaitAll(taskList.ToArray());
-                taskList.Clear();
 
                 unitOfWork.Commit();
             }
