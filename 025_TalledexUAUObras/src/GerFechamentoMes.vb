@@ -415,10 +415,12 @@ Partial Public Class GerFechamentoMes
             ' so this validation must run first on the same instance. Running it again on that
             ' instance adds the rows a second time.
             Me.ListaPedidos.AddRange(Me.MontarListaItensPedidoDoFechamento(rs, False))
+            rs.Close()
 
             rs = ConsultarTranspSiTransferirAutomatico(dadosObra.Empresa, dadosObra.Obra,
                                                 mesFechamento, dadosObra.listaMesesFechamento.First.MesSubsequente)
             Me.ListaPedidosFrete.AddRange(Me.MontarListaItensPedidoDoFechamento(rs, True))
+            rs.Close()
 
             ' Pending items are logged as blocking warnings only when AcaoPedidosEmCotacao_va
             ' is 0. Otherwise both flags stay True and the items are kept for transfer. Both
@@ -433,10 +435,12 @@ Partial Public Class GerFechamentoMes
                 rs = BuscarItemPedSIProcNaoAcompanhadosPedidos(dadosObra.Empresa, dadosObra.Obra,
                                                                mesFechamento, dadosObra.listaMesesFechamento.First.MesSubsequente)
                 Me.ListaPedidos.AddRange(Me.MontarListaItensPedidoDoFechamento(rs, False))
+                rs.Close()
 
                 rs = BuscarItemPedSIProcNaoAcompanhadosRequisicoes(dadosObra.Empresa, dadosObra.Obra,
                                                                    mesFechamento, dadosObra.listaMesesFechamento.First.MesSubsequente)
                 Me.ListaPedidos.AddRange(Me.MontarListaItensPedidoDoFechamento(rs, False))
+                rs.Close()
 
                 ' DadosParaTransferir is only ever set to True here and is never reset by this
                 ' method.
@@ -472,9 +476,9 @@ Partial Public Class GerFechamentoMes
                     If Me.ListaPedidos.Count > 0 Then
                         resultado = TransferirItemPedSIAutomatico(Me.ListaPedidos, Me.usuario, Me._repServicoAnterior, False)
                     End If
-                    If Me.ListaPedidosFrete.Count > 0 Then
-                        ' When both lists have items, this result replaces the one from the
-                        ' order transfer, so the caller sees only the freight outcome.
+                    If Me.ListaPedidosFrete.Count > 0 AndAlso resultado.Sucesso Then
+                        ' The freight transfer only runs when the order transfer succeeded,
+                        ' so an order failure is what the caller sees.
                         resultado = TransferirItemPedSIAutomatico(Me.ListaPedidosFrete, Me.usuario, Me._repServicoAnterior, True)
                     End If
             End Select
@@ -585,6 +589,13 @@ Partial Public Class GerFechamentoMes
                 sucess = False
                 numContador += 1
 
+                ' When the month changes and a month was already seen, the text gathered so
+                ' far is written under the previous month before this item is added.
+                If item.MesPl <> mesAtual AndAlso mesAtual <> Nothing Then
+                    AddLogFechamentoAutomatico(dadosObra, mesAtual, 2, mensCabec & mensItens & mensFinal, 1, False)
+                    mensItens = ""
+                End If
+
                 Dim descrInsumoPed = GetDescricao(dicDescricao, item.InsumoPed)
                 Dim descrInsumoPl = GetDescricao(dicDescricao, item.InsumoPl)
                 Dim descrServico = GetDescricao(dicDescricao, item.Servico)
@@ -608,15 +619,11 @@ Partial Public Class GerFechamentoMes
                     "Num. Pedido: " & item.NumeroPed & vbNewLine &
                     vbNewLine
 
-                ' VB gives AndAlso precedence over OrElse, so this reads as (the month changed
-                ' and a month was already seen) or (this is the last item). At each such point
-                ' the header, the gathered item text and the footer are written as one log
-                ' entry, and the item text is cleared.
-                If item.MesPl <> mesAtual AndAlso mesAtual <> Nothing OrElse numContador = listPed.Count Then
-                    ' Only a one-item list reaches this with the sentinel still set, so the
-                    ' entry takes that item's month instead of DateTime.MinValue.
-                    If mesAtual = Nothing Then mesAtual = item.MesPl
-                    AddLogFechamentoAutomatico(dadosObra, mesAtual, 2, mensCabec & mensItens & mensFinal, 1, False)
+                ' At the last item the header, the gathered item text and the footer are
+                ' written as one log entry under this item's month, and the item text is
+                ' cleared.
+                If numContador = listPed.Count Then
+                    AddLogFechamentoAutomatico(dadosObra, item.MesPl, 2, mensCabec & mensItens & mensFinal, 1, False)
                     mensItens = ""
                 End If
                 mesAtual = item.MesPl
@@ -668,6 +675,7 @@ Partial Public Class GerFechamentoMes
             End If
             rs.MoveNext()
         End While
+        rs.Close()
 
         Return dic
     End Function
