@@ -557,7 +557,7 @@ Public Class GerGestaoFechamentoObras
             ' longer than 101 months fails.
             sbCondicao.AppendLine("       OPTION(MAXRECURSION 0) ")
 
-            Return repObras.ExecuteSql(sbCondicao.ToString)
+            Return repObras.LoadSqlRecordset(sbCondicao.ToString)
         Catch ex As Exception
             Throw
         End Try
