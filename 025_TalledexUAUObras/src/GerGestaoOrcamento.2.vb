@@ -398,7 +398,7 @@ Partial Public Class GerGestaoOrcamento
                 ' An empty date string skips the assignment, so the conversion never sees it.
                 ' In VB a Nothing string also compares equal to "", so Nothing is skipped too.
                 If dataInicio <> "" Then
-                    .Dfim_eo = CType(dataInicio, Date)
+                    .Dini_eo = CType(dataInicio, Date)
                 End If
                 ' The same guard applies to dataFim. A non-empty string that cannot be parsed
                 ' still throws InvalidCastException.
