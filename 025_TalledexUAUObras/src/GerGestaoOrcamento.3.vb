@@ -400,8 +400,8 @@ Partial Public Class GerGestaoOrcamento
         Try
 
             ' Each predecessor link is rebuilt against the snapshot. Both ends are looked up in
-            ' Planilha by Num_pla and matched to PlanilhaGe on Empresa, Obra, NumOrca, Item and
-            ' Serv. A link whose end has no copied row is dropped by the inner joins.
+            ' Planilha by Num_pla and matched to PlanilhaGe on Empresa, Obra, NumOrca, Item,
+            ' Serv and NumGe. A link whose end has no copied row is dropped by the inner joins.
             SQL = $"INSERT INTO PredPlanServOrcaGe ([NumPla_opps],[NumPlaPred_opps],[Tipo_opps],[Latencia_opps],[NumGe_opps])
                             SELECT PlanilhaGe.Num_pla,PlanilhaGePred.Num_pla,[Tipo_opps],[Latencia_opps], {numGe}
                             FROM PredPlanServOrca
@@ -413,6 +413,7 @@ Partial Public Class GerGestaoOrcamento
                             and PlanilhaGe.NumOrca_pla = Planilha.NumOrca_pla
                             and PlanilhaGe.Item_pla = Planilha.Item_pla
                             and PlanilhaGe.Serv_pla = Planilha.Serv_pla
+                            and PlanilhaGe.NumGe_pla = {numGe}
                             INNER JOIN Planilha PlanilhaPred 
                             ON PlanilhaPred.Num_pla = PredPlanServOrca.NumPlaPred_opps
                             INNER JOIN PlanilhaGe PlanilhaGePred 
@@ -421,6 +422,7 @@ Partial Public Class GerGestaoOrcamento
                             and PlanilhaGePred.NumOrca_pla = PlanilhaPred.NumOrca_pla
                             and PlanilhaGePred.Item_pla = PlanilhaPred.Item_pla
                             and PlanilhaGePred.Serv_pla = PlanilhaPred.Serv_pla
+                            and PlanilhaGePred.NumGe_pla = {numGe}
                             WHERE Planilha.Empresa_pla = {empresa}
                             AND Planilha.Obra_pla = '{Replace(obra, "'", "''")}'
                             AND Planilha.NumOrca_pla = {numOrca}"

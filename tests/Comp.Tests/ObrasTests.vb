@@ -272,4 +272,24 @@ Public Class ObrasTests
         Assert.Equal("", resultado.Mensagem)
         Assert.Equal("Cimento 13430 25.5 U13430 0 1", _banco.Consultar("SELECT Descr_ins + ' ' + CAST(CAST(Preco_ins AS FLOAT) AS VARCHAR(20)) + ' ' + QuemCad_ins + ' ' + CAST(AtInat_ins AS VARCHAR(3)) + ' ' + CAST((SELECT COUNT(*) FROM InsumosSGQ WHERE CodInsumo_ins = 'I13430') AS VARCHAR(3)) FROM InsumosGeral WHERE Cod_ins = 'I13430'"))
     End Sub
+
+    ''' <summary>
+    ''' 025 GerGestaoOrcamento.GravarPredPlanServOrcaGe: with the budget stored under two snapshots, the predecessor link copied
+    ''' to the second joins that snapshot's rows only, once.
+    ''' </summary>
+    <Fact>
+    Public Sub PredecessoraDaGestaoLigaSoAsLinhasDaMesmaGestao()
+        _banco.Executar("INSERT INTO Planilha (Empresa_pla, Obra_pla, NumOrca_pla, Serv_pla, Item_pla) VALUES (3130, 'PG31', 1, 'SA', '01'), (3130, 'PG31', 1, 'SB', '02');
+                         INSERT INTO PlanilhaGe (Empresa_pla, Obra_pla, NumOrca_pla, Serv_pla, Item_pla, NumGe_pla) VALUES (3130, 'PG31', 1, 'SA', '01', 1), (3130, 'PG31', 1, 'SB', '02', 1), (3130, 'PG31', 1, 'SA', '01', 2), (3130, 'PG31', 1, 'SB', '02', 2);
+                         INSERT INTO PredPlanServOrca (Num_opps, NumPla_opps, NumPlaPred_opps, Tipo_opps, Latencia_opps)
+                         SELECT 3130, a.Num_pla, b.Num_pla, 1, 0 FROM Planilha AS a, Planilha AS b WHERE a.Empresa_pla = 3130 AND a.Serv_pla = 'SA' AND b.Empresa_pla = 3130 AND b.Serv_pla = 'SB'")
+
+        Assert.True(New Talledex.UAU.Obras.GerGestaoOrcamento().GravarPredPlanServOrcaGe(3130, "PG31", 1, 2).Sucesso)
+
+        Dim ligadas As New DataTable
+        Using adaptador As New SqlClient.SqlDataAdapter("SELECT a.Serv_pla, a.NumGe_pla, b.Serv_pla, b.NumGe_pla FROM PredPlanServOrcaGe INNER JOIN PlanilhaGe AS a ON a.Num_pla = NumPla_opps INNER JOIN PlanilhaGe AS b ON b.Num_pla = NumPlaPred_opps WHERE a.Empresa_pla = 3130 AND NumGe_opps = 2", _banco.Conexao)
+            adaptador.Fill(ligadas)
+        End Using
+        Assert.Equal({"SA 2 SB 2"}, ligadas.Rows.Cast(Of DataRow)().Select(Function(r) String.Join(" ", r.ItemArray)))
+    End Sub
 End Class
