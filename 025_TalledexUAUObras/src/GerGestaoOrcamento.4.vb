@@ -181,8 +181,8 @@ Partial Public Class GerGestaoOrcamento
             ' must be assigned before this method is called, because it is used directly on the
             ' next lines.
             gerAuxControleFisico.EventosStatusProcessamentoControleFisico = EventosStatusProcessamentoGestaoOrcValue
-            ' The temporary table is created before the transaction starts. It is removed right
-            ' after the control-list links are updated.
+            ' The temporary table is created before the transaction starts. It is removed when the
+            ' method ends, on every path.
             gerAuxControleFisico.CriarTabTempAuxItensControleFisico()
             EventosStatusProcessamentoGestaoOrcValue.onExecutarAcao("Gravando a gestão do orçamento...")
 
@@ -211,6 +211,7 @@ Partial Public Class GerGestaoOrcamento
                 ' curve is kept without items.
                 If IsNothing(curvaABCPorInsumo) Then
                     transMgr.RollbackTransaction()
+                    criarCurva.Sucesso = False
                     Return criarCurva
                 Else
                     If copiarQtdeVinculada Then
@@ -231,7 +232,6 @@ Partial Public Class GerGestaoOrcamento
                 Dim numeroABC As Object = bdTemp.LoadSqlRecordset(sql).Fields("NumABC").Value
 
                 criarItens = gerAuxControleFisico.AtualizarVinculoListaControleFisicoPorCurvaABCEGestao(empresa, codObra, numeroABC, usrLogin, numOrcamento)
-                gerAuxControleFisico.ExcluirTabTempAuxItensControleFisico()
 
                 If Not criarItens.Sucesso Then
                     transMgr.RollbackTransaction()
@@ -258,6 +258,8 @@ Partial Public Class GerGestaoOrcamento
                 transMgr.RollbackTransaction()
             End If
             Throw
+        Finally
+            gerAuxControleFisico.ExcluirTabTempAuxItensControleFisico()
         End Try
     End Function
 
