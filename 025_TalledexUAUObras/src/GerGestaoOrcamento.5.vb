@@ -67,7 +67,7 @@ Partial Public Class GerGestaoOrcamento
                         End If
 
                     Else
-                        listBaseGestaoOrcamento = CType(listBase.item(index), DadosBaseGestaoOrcamento()).ToList
+                        listBaseGestaoOrcamento = listBase.item(index).ToList
                     End If
 
                     ' One row is added per curve before Montarvalores fills in the values for
@@ -83,10 +83,11 @@ Partial Public Class GerGestaoOrcamento
             If _listGestaoOrcamento.Count <> 0 And (_financeiro) Then
                 Dim linha As Integer = 0
 
-                ' The total row sums every loaded row of a period, whatever its item or
-                ' service.
+                ' The total row sums the service rows of a period; item-level rows are
+                ' left out so each amount is counted once.
                 listBaseGestaoOrcamento = (
                 From p In listBaseGestaoRealizado
+                Where p.Servico <> "-1"
                 Group By periodo = p.Periodo Into g = Group
                 Select New DadosBaseGestaoOrcamento With {
                   .Item = "",
@@ -129,18 +130,18 @@ Partial Public Class GerGestaoOrcamento
 
                 Montarvalores("", "", TOTAL, listBaseGestaoOrcamento)
 
-                ' FindIndex matches on the description only, so linha always points at the
-                ' first TOTAL row.
+                ' FindIndex matches the ACUMULADO row of the same curve, so linha points at
+                ' the accumulated row of each TOTAL row's curve.
                 For Each item As GestaoOrcamento In _listGestaoOrcamento.FindAll(Function(x) x.Descricao = TOTAL)
-                    linha = _listGestaoOrcamento.FindIndex(Function(x) x.Descricao = item.Descricao)
+                    linha = _listGestaoOrcamento.FindIndex(Function(x) x.Descricao = ACUMULADO And x.IndiceCurva = item.IndiceCurva)
 
                     If linha <> -1 Then
                         _listGestaoOrcamento.Item(linha).ValorAnterior += item.ValorAnterior
 
                         _listGestaoOrcamento.Item(linha).SetValor("Anterior", item.ValorAnterior)
 
-                        ' Only quantity ("Q") and cost ("C") values are carried into the total
-                        ' row.
+                        ' Only quantity ("Q") and cost ("C") values are carried into the
+                        ' accumulated row.
                         For Each valorItem As GestaoOrcamento.Valor In item.Valores.Where(Function(x) {"Q"c, "C"c}.Contains(x.Tipo))
 
                             ' Curves 5, 8 and 11 hold percentages, so they are computed from
