@@ -2097,7 +2097,7 @@ Public Class GerMedicaoCOM
                                 saldoDistribuido = 0
                             End If
 
-                            saldoItensMedicao.Item(index).SaldoItem = Comp.MetodosGerais.ArredN(saldoItensMedicao.Item(index).SaldoItem - saldoARatear, 2)
+                            If index > -1 Then saldoItensMedicao.Item(index).SaldoItem = Comp.MetodosGerais.ArredN(saldoItensMedicao.Item(index).SaldoItem - saldoARatear, 2)
 
                             blnAdiantamneto = True
                             comandos.AdicionarComando(MontarUpdateAtualizarValorAdContSiMedTemp(saldoARatear, _
@@ -2228,7 +2228,7 @@ Public Class GerMedicaoCOM
                                 saldoAdContSiMed = valorNaoVinculadoMedicao
                                 valorNaoVinculadoMedicao = 0
                             End If
-                            saldoItensMedicao.Item(index).SaldoItem = Comp.MetodosGerais.ArredN(saldoItensMedicao.Item(index).SaldoItem - saldoAdContSiMed, 2)
+                            If index > -1 Then saldoItensMedicao.Item(index).SaldoItem = Comp.MetodosGerais.ArredN(saldoItensMedicao.Item(index).SaldoItem - saldoAdContSiMed, 2)
 
                             blnAdiantamneto = True
                             comandos.AdicionarComando(MontarUpdateAtualizarValorAdContSiMedTemp(saldoAdContSiMed, _
