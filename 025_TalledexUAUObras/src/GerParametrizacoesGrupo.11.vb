@@ -221,8 +221,8 @@ Partial Public Class GerParametrizacoesGrupo
                                                             rsItens.Fields("NumPedido_temp").Value,
                                                             rsItens.Fields("ItemPed_Temp").Value,
                                                             rsItens.Fields("Insumo_temp").Value,
-                                                            "Cadastro da empresa - 0 (zero) Número de confirmações necessárias para confirmação dos itens da requisição.",
-                                                            "")
+                                                            usuarioAlteracao,
+                                                            "Cadastro da empresa - 0 (zero) Número de confirmações necessárias para confirmação dos itens da requisição.")
 
                         ' Formatting Now to whole seconds drops fractions of a second from the
                         ' approval time.
