@@ -141,6 +141,8 @@ Partial Public Class GerParametrizacoesGrupo
 
                         ExcluirConfirmacaoItemReqCompra(empInfo.Codigo_emp, "", novoValorConfig, False, "", 2)
 
+                        gerAprovacao.ExcluirAprovacaoNaoConcluida(EnTipoAprovacao.FaturamentoDireto, CInt(empInfo.Codigo_emp))
+
                         gerConfigUau.GravarConfigEmpresas(CShort(empInfo.Codigo_emp), 0, 0, "WAprovacaoFaturamentoDireto", novoValorConfig)
                     End If
 
