@@ -95,7 +95,12 @@ Partial Public Class GerParametrizacoesGrupo
                                FROM ConfigCapVendaEmpresa
                               WHERE ConfigCapVendaEmpresa.Empresa_ccve = " & empresa)
 
-                numCcve = CInt(DirectCast(sa.LoadSqlRecordset(sql.ToString), _Recordset).Fields("Num_ccve").Value)
+                Dim rsNumCcve As _Recordset = DirectCast(sa.LoadSqlRecordset(sql.ToString), _Recordset)
+                Try
+                    numCcve = CInt(rsNumCcve.Fields("Num_ccve").Value)
+                Finally
+                    rsNumCcve.Close()
+                End Try
 
                 sql.Clear()
 
