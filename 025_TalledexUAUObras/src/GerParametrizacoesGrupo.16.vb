@@ -265,7 +265,7 @@ Partial Public Class GerParametrizacoesGrupo
             ' Only active products (AtInat_psc = 0) are returned.
             sql.AppendLine("     AND AtInat_psc = 0")
 
-            Return sqlClientEntity.LoadSqlRecordset(sql.ToString(), Nothing, CommandTypeEnum.adCmdStoredProc)
+            Return sqlClientEntity.LoadSqlRecordset(sql.ToString(), Nothing, CommandTypeEnum.adCmdText)
         Catch ex As Exception
             Throw
         End Try
@@ -284,7 +284,7 @@ Partial Public Class GerParametrizacoesGrupo
             ' Only active people (AtInat_pes = 0) are returned.
             sql.AppendLine("    AND AtInat_pes = 0 ")
 
-            Return sqlClientEntity.LoadSqlRecordset(sql.ToString(), Nothing, CommandTypeEnum.adCmdStoredProc)
+            Return sqlClientEntity.LoadSqlRecordset(sql.ToString(), Nothing, CommandTypeEnum.adCmdText)
         Catch ex As Exception
             Throw
         End Try
