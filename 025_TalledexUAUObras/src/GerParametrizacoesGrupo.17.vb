@@ -54,7 +54,7 @@ Partial Public Class GerParametrizacoesGrupo
         Public Const WImpSegViaSolPgto As String = "WImpSegViaSolPgto"
         Public Const WIndRetencaoContratual As String = "WIndRetencaoContratual"
         Public Const WInformaProcessoDiferenteNF As String = "WInformaProcessoDiferenteNF"
-        Public Const WChkAddImpostosVinculadoProc As String = "WChkAddImpostosVinculadoProc "
+        Public Const WChkAddImpostosVinculadoProc As String = "WChkAddImpostosVinculadoProc"
         Public Const WChkGerarRetencaoNFnoProcesso As String = "WChkGerarRetencaoNFnoProcesso"
     End Class
 
