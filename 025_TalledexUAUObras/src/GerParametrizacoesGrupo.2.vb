@@ -641,7 +641,7 @@ Partial Public Class GerParametrizacoesGrupo
                 ' One work can come back once per structure number, so a company|work pair is
                 ' added only if its text is not already in vinc. countVinc therefore counts
                 ' works, not rows.
-                If (vinc.Contains(rsEstruturaPL.Fields("Empresa_ppl").Value & "|" & rsEstruturaPL.Fields("Obra_ppl").Value)) = False Then
+                If ((" " & vinc).Contains(" " & rsEstruturaPL.Fields("Empresa_ppl").Value & "|" & rsEstruturaPL.Fields("Obra_ppl").Value & " ")) = False Then
 
                     countVinc = countVinc + 1
 
@@ -659,14 +659,14 @@ Partial Public Class GerParametrizacoesGrupo
                 rsEstruturaPL.MoveNext()
             End While
 
-            ' vinc is only tested for emptiness. The works listed in the message come from
-            ' empObras as passed in, not from the matched rows.
+            ' vinc is tested for emptiness. The works listed in the message come from vinc,
+            ' that is, from the matched rows.
             If vinc = "" Then
                 Return ""
             Else
                 ' countVinc > 1 switches every noun phrase to the plural. It depends on pairs
                 ' only, so one work linked to two structures still gets the singular wording.
-                Return "O grupo " & grupo & " está vinculado em " & If(countVinc > 1, "estruturas", "estrutura") & " padrão de planejamento." & vbCrLf & vbCrLf & "Deseja excluir " & If(countVinc > 1, "os vínculos das obras", "o vínculo da obra") & " com o grupo?" & vbCrLf & vbCrLf & "Atenção!" & vbCrLf & "Se Sim: Será removido o vínculo do planejamento " & If(countVinc > 1, "das obras", "da obra") & " com as estruturas de planejamento onde o grupo estiver vinculado." & vbCrLf & vbCrLf & "Obra(s) com vínculo(s) de planejamento com estrutura(s): " & empObras & vbCrLf & "Estrutura(s): " & String.Join(", ", numsPL.ToArray)
+                Return "O grupo " & grupo & " está vinculado em " & If(countVinc > 1, "estruturas", "estrutura") & " padrão de planejamento." & vbCrLf & vbCrLf & "Deseja excluir " & If(countVinc > 1, "os vínculos das obras", "o vínculo da obra") & " com o grupo?" & vbCrLf & vbCrLf & "Atenção!" & vbCrLf & "Se Sim: Será removido o vínculo do planejamento " & If(countVinc > 1, "das obras", "da obra") & " com as estruturas de planejamento onde o grupo estiver vinculado." & vbCrLf & vbCrLf & "Obra(s) com vínculo(s) de planejamento com estrutura(s): " & vinc & vbCrLf & "Estrutura(s): " & String.Join(", ", numsPL.ToArray)
             End If
 
         Catch ex As Exception
