@@ -354,6 +354,8 @@ Partial Public Class GerParametrizacoesGrupo
 
             End If
 
+            _habilitarFollowUP = 0
+
             For Each obrasInfoTemp In listaObrasGrupo
 
                 If habilitarFollowUpGrupoObas Then
