@@ -286,7 +286,8 @@ Partial Public Class GerParametrizacoesGrupo
 
             ' Item and service come from PlanTotalPadrao through the join on plan number and
             ' row number. They are aliased to the _pi names so the rows fit PlanInsumo.
-            sql = String.Format(" SELECT CodIns_pi,
+            sql = String.Format(" SELECT NumPpl_pi,
+                                             CodIns_pi,
                                              ptp.Item_plt AS Item_pi,
                                              ptp.Serv_plt AS Serv_pi,
                                              Unid_pi,
