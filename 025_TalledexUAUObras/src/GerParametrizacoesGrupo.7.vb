@@ -150,7 +150,7 @@ Partial Public Class GerParametrizacoesGrupo
                     Return resultadoInsercao
                 ElseIf Dbl(listaPlanProdPadrao(idxPlanProd).NumPadrao_ppl) <> repPlanPadrao.Num_ppl Then
                     planPadraoPlanProd.LoadByPrimaryKey(listaPlanProdPadrao(idxPlanProd).NumPadrao_ppl)
-                    resultadoInsercao.AddMensagem(msgErro & $"Motivo: Já existe planejamento nessa obra vinculado a outra estrutura ({listaPlanProdPadrao(idxPlanProd).NumPadrao_ppl & " - " & listaPlanProdPadrao(idxPlanProd).Descricao_ppl}) com o mesmo produto e contrato.")
+                    resultadoInsercao.AddMensagem(msgErro & $"Motivo: Já existe planejamento nessa obra vinculado a outra estrutura ({listaPlanProdPadrao(idxPlanProd).NumPadrao_ppl & " - " & planPadraoPlanProd.Descricao_ppl}) com o mesmo produto e contrato.")
                     Return resultadoInsercao
                 End If
             End If
@@ -317,7 +317,7 @@ Partial Public Class GerParametrizacoesGrupo
 
                         If Not resultadoInsercao.Sucesso Then
                             resultadoUpdate.Mensagem = $"Não foi possivel atualizar as unidade dos serviços no planejamento da obra {obra.Cod_obr}."
-                            resultadoUpdate.AddMensagem(resultadoAlteraTipoControle.Mensagem)
+                            resultadoUpdate.AddMensagem(resultadoInsercao.Mensagem)
                             Return resultadoUpdate
                         End If
 
