@@ -51,7 +51,7 @@ Partial Public Class GerParametrizacoesGrupo
 
 #Region " Atualiza Serviços Planejamento "
             For Each servPlanPadrao As PlanTotalPadraoInfo In listaServicosPlanPadrao
-                If listaItensPlan.Where(Function(x) x.Item_plt = servPlanPadrao.Item_plt).Count() Then
+                If listaServicosPlan.Where(Function(x) x.Item_plt = servPlanPadrao.Item_plt And x.Serv_plt = servPlanPadrao.Serv_plt).Count() Then
                     If Not resultPerm.Sucesso Then
                         resultOK.Mensagem = String.Format("Não foi possivel {0} o serviço {1} do planejamento da obra {2}.", If(servPlanPadrao.AtInat_plt = 0, "0 - Ativar", "1 - Inativar"), servPlanPadrao.Serv_plt, obra)
                         resultOK.AddMensagem(resultPerm.Mensagem)
