@@ -151,17 +151,17 @@ Partial Public Class GerParametrizacoesGrupo
             ' Only the current row is read. With a group code given, the query is filtered to that
             ' code, so an empty recordset means an unknown group and returns False.
             If Not rsGruposEmpresa.RecordCount = 0 Then
-                ' Each area is compared with exactly 1. ConfigRelatorios and the aliased columns
+                ' Each area counts as configured when its count is above 0. ConfigRelatorios and the aliased columns
                 ' are not checked because they repeat the counts already listed here.
-                If rsGruposEmpresa.Fields.Item("ConfigContabil").Value = 1 Or _
-                   rsGruposEmpresa.Fields.Item("ConfigFiscal").Value = 1 Or _
-                   rsGruposEmpresa.Fields.Item("ConfigQualidade").Value = 1 Or _
-                   rsGruposEmpresa.Fields.Item("ConfigCapVenda").Value = 1 Or _
-                   rsGruposEmpresa.Fields.Item("ConfigAprovacoes").Value = 1 Or _
-                   rsGruposEmpresa.Fields.Item("ConfigVenda").Value = 1 Or _
-                   rsGruposEmpresa.Fields.Item("ConfigFinanceiro").Value = 1 Or _
-                   rsGruposEmpresa.Fields.Item("ConfigSuprimentos").Value = 1 Or _
-                   rsGruposEmpresa.Fields.Item("ConfigObras").Value = 1 Then
+                If rsGruposEmpresa.Fields.Item("ConfigContabil").Value > 0 Or _
+                   rsGruposEmpresa.Fields.Item("ConfigFiscal").Value > 0 Or _
+                   rsGruposEmpresa.Fields.Item("ConfigQualidade").Value > 0 Or _
+                   rsGruposEmpresa.Fields.Item("ConfigCapVenda").Value > 0 Or _
+                   rsGruposEmpresa.Fields.Item("ConfigAprovacoes").Value > 0 Or _
+                   rsGruposEmpresa.Fields.Item("ConfigVenda").Value > 0 Or _
+                   rsGruposEmpresa.Fields.Item("ConfigFinanceiro").Value > 0 Or _
+                   rsGruposEmpresa.Fields.Item("ConfigSuprimentos").Value > 0 Or _
+                   rsGruposEmpresa.Fields.Item("ConfigObras").Value > 0 Then
 
                     Return True
                 End If
