@@ -143,9 +143,9 @@ Partial Public Class GerPlanejamentoObra
             Return retorno
 
         Catch ex As Exception
-            ' Any exception ends the validation as a failure with an empty message.
+            ' Any exception ends the validation as a failure carrying the exception message.
             retorno.Sucesso = False
-            retorno.Mensagem = ""
+            retorno.Mensagem = ex.Message
             Return retorno
         End Try
 
