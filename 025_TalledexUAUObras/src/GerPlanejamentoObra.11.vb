@@ -479,7 +479,7 @@ Partial Public Class GerPlanejamentoObra
             ' An empty recordset means every planned balance matches its projection within 0.20.
             rsContratos = contratoDesembolso.LoadSqlRecordset(sqlCont, Nothing, CommandTypeEnum.adCmdStoredProc)
             'caso seja encontras divvergencia entre valor projetado x o planejamento
-            If rsContratos Is Nothing Or rsContratos.EOF Then
+            If rsContratos Is Nothing OrElse rsContratos.EOF Then
                 Return resultadoExecucao
             End If
 
