@@ -10,7 +10,7 @@ Partial Public Class GerPlanejamentoObra
                                                      usuario As String) As Comp.ResultadoExecucao
         Dim resultadoExecucao As New Comp.ResultadoExecucao
         Dim gerPlanObra As New Comp.GerPlanejamento
-        Dim rs As UAUADODB.Recordset
+        Dim rs As UAUADODB.Recordset = Nothing
         Dim listCustoProjetadoOrigem As New List(Of EfetivarAprovacaoPlanejamento.CustoProjetado)
         Dim gerenciadorVolta As New Comp.GerVolta
 
@@ -24,7 +24,7 @@ Partial Public Class GerPlanejamentoObra
                     listCustoProjetadoOrigem = MontarListaCustoProjetado(.Fields)
                 End With
 
-                ' Both flags are overwritten on each pass, so only the last row checked decides.
+                ' The first positive month that is not closed keeps the flag set and stops the check.
                 ' With no positive rows the flag stays False and zero-value rows are checked next.
                 For Each ln In listCustoProjetadoOrigem.FindAll(Function(c As EfetivarAprovacaoPlanejamento.CustoProjetado) c.Valor > 0)
 
@@ -32,7 +32,7 @@ Partial Public Class GerPlanejamentoObra
                     ' The month is sent as a short date string, so its format follows the current
                     ' culture.
                     resultadoExecucao.Sucesso = gerenciadorVolta.VerificarRealizouFechamento(ln.Empresa, ln.Obra, ln.Mes.ToString("d"))
-                    If resultadoExecucao.Sucesso Then possuiDesembolso = False
+                    If resultadoExecucao.Sucesso Then possuiDesembolso = False Else Exit For
 
                 Next
 
@@ -42,7 +42,7 @@ Partial Public Class GerPlanejamentoObra
 
                         possuiDesembolso = True
                         resultadoExecucao.Sucesso = gerenciadorVolta.VerificarRealizouFechamento(ln.Empresa, ln.Obra, ln.Mes.ToString("d"))
-                        If resultadoExecucao.Sucesso Then possuiDesembolso = False
+                        If resultadoExecucao.Sucesso Then possuiDesembolso = False Else Exit For
 
                     Next
 
@@ -98,6 +98,8 @@ Partial Public Class GerPlanejamentoObra
             Return resultadoExecucao
         Catch ex As Exception
             Throw
+        Finally
+            If rs IsNot Nothing Then rs.Close()
         End Try
 
     End Function
