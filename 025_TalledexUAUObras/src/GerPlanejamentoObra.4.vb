@@ -648,14 +648,14 @@ Partial Public Class GerPlanejamentoObra
                          & "   ) AS QtdeFEstoque, "
                 ''AS TotalValorFEstoque
                 strSQL = strSQL & " (" & vbCrLf _
-                                & "    SELECT COALESCE(SUM(Qtde_est), 0) * COALESCE(ValPrecoUnit_est, 0) AS TotalValorFEstoque" & vbCrLf _
+                                & "    SELECT COALESCE(SUM(Qtde_est * COALESCE(ValPrecoUnit_est, 0)), 0) AS TotalValorFEstoque" & vbCrLf _
                                 & "    FROM FEstoque" & vbCrLf _
                                 & "    WHERE Empresa_item = Empresa_est " & vbCrLf _
                                 & "     AND ObraProc_item = Obra_est " & vbCrLf _
                                 & "     AND NumProc_item = NumProc_est " & vbCrLf _
                                 & "     AND CodInsProc_item = Ins_est " & vbCrLf _
                                 & "     AND NumCotProc_item = NumCot_est" & vbCrLf _
-                                & "    GROUP BY Empresa_est, Obra_est, NumProc_est, Ins_est, NumCot_est, ValPrecoUnit_est" & vbCrLf _
+                                & "    GROUP BY Empresa_est, Obra_est, NumProc_est, Ins_est, NumCot_est" & vbCrLf _
                                 & "   ) AS TotalValorFEstoque, ValUnitProc_item, NumCotProc_item "
                 ' NOT LIKE on a NULL Conf_Proc is unknown rather than true, so it is the IS NULL
                 ' branch that keeps parcels with no Conf_Proc. Parcels whose Conf_Proc contains Q
@@ -1372,6 +1372,12 @@ Partial Public Class GerPlanejamentoObra
                          & "  WHEN 28 THEN   'AQO'" _
                          & "WHEN 30 THEN   'PAQO'" _
                          & "  WHEN 31 THEN   'CPAQO' " _
+                         & "  WHEN 13 THEN   'CAQ' " _
+                         & "  WHEN 21 THEN   'CAO' " _
+                         & "  WHEN 25 THEN   'CQO' " _
+                         & "  WHEN 26 THEN   'PQO' " _
+                         & "  WHEN 27 THEN   'CPQO' " _
+                         & "  WHEN 29 THEN   'CAQO' " _
                          & "  ELSE   '' END Indicador ," _
                          & " ((CASE WHEN Comentario.NumDoc_Com IS NOT NULL THEN 'C' ELSE '' END) + " _
                          & "(CASE WHEN Pendencia.NumDoc_Pen IS NOT NULL THEN 'P' ELSE '' END) + " _
@@ -1868,6 +1874,8 @@ Partial Public Class GerPlanejamentoObra
                 strSQL = strSQL & " WHERE TipoCont_cont = 1 AND (EmpPaga_cont IS NULL OR EmpFatura_cont IS NULL) "
                 strSQL = strSQL & " ) AS TABELA"
                 objDal.ExecuteSql(strSQL)
+
+                strSQL = "SELECT * FROM #temp"
 
             Case 48 ''Preços diferentes dos insumos na Cincos para o mesmo mês
                 If Trim(strObrasSel) <> "" Then
@@ -2616,10 +2624,10 @@ Partial Public Class GerPlanejamentoObra
                                 "           VALUES(" & rstTemp.Fields("Empresa_dproc").Value & vbCrLf & _
                                 "                 ,'" & rstTemp.Fields("Obra_dproc").Value & "'" & vbCrLf & _
                                 "                 ," & rstTemp.Fields("NumProc_dproc").Value & vbCrLf & _
-                                "                 ," & rstTemp.Fields("NumCot_dproc").Value & vbCrLf & _
-                                "                 ," & rstTemp.Fields("NumOc_dproc").Value & vbCrLf & _
+                                "                 ," & If(IsDBNull(rstTemp.Fields("NumCot_dproc").Value), "NULL", CStr(rstTemp.Fields("NumCot_dproc").Value)) & vbCrLf & _
+                                "                 ," & If(IsDBNull(rstTemp.Fields("NumOc_dproc").Value), "NULL", CStr(rstTemp.Fields("NumOc_dproc").Value)) & vbCrLf & _
                                 "                 ,26, " & vbCrLf & _
-                                "'" & Format(rstTemp.Fields("DataProc_dproc").Value, "MM/dd/yyyy HH:mm:ss") & "'" & vbCrLf & _
+                                If(IsDBNull(rstTemp.Fields("DataProc_dproc").Value), "NULL", "'" & Format(rstTemp.Fields("DataProc_dproc").Value, "MM/dd/yyyy HH:mm:ss") & "'") & vbCrLf & _
                                 "                  )"
 
                         ''NÃO FAZ SENTIDO EXIBIR A DATA COMO NULL, ONDE ESTA APROPRIANDO VALOR NO CUSTO
