@@ -127,6 +127,7 @@ Partial Public Class GerPlanejamentoObra
       If (Trim(strEmpObraSel) <> "") Then
          strSQLReplace = objObras.MontaWhereMultEmpresa(strEmpObraSel, "Empresa_xxx", "Obra_xxx")
       End If
+      If Trim(strSQLReplace) = "" Then strSQLReplace = " 1 = 1 "
 
       'Montar o filtro de Data Inicio e Fim
       If strDtIni <> "" AndAlso IsDate(strDtIni) AndAlso strDtFim <> "" AndAlso IsDate(strDtFim) Then
@@ -205,7 +206,7 @@ Partial Public Class GerPlanejamentoObra
          "            WHERE " & Replace(strSQLReplace, "_xxx", "_req") & vbCrLf & _
                           Replace(strDtIniFim, "PlMes_xxx", "MesPl_ireq") & vbCrLf & _
                           Replace(strProcessoSel, "_xxx", "_ireq") & vbCrLf & _
-         "            GROUP BY Empresa_req, Obra_req, NumProc_ireq, Ins_ireq, MesPL_ireq, ValPreco_ireq, ItensRequisicoes.Empresa_ireq " & vbCrLf & _
+         "            GROUP BY Empresa_req, Obra_req, NumProc_ireq, Ins_ireq, MesPL_ireq, ItensRequisicoes.Empresa_ireq " & vbCrLf & _
          "      ) AS TabSaida ON Empresa_itsi = Empresa AND Obra_itsi = Obra AND NumProc_itsi = Processo " & vbCrLf & _
          "         AND InsumoProc_itsi = Insumo AND Plmes_itsi = MesPL_ItemRequisicao " & vbCrLf
 
