@@ -320,7 +320,7 @@ Partial Public Class GerPlanejamentoObra
             "           AND Obra_ProcPar = Itens_Proc.ObraProc_Item " & vbCrLf & _
             "           AND NumProc_ProcPar = Itens_Proc.NumProc_Item " & vbCrLf & _
             "       WHERE Status_est = 0 " & vbCrLf & _
-            "           AND " & Replace(strWhere, "_xxx", "_est") & vbCrLf & _
+            "           " & If(strWhere <> "", "AND " & Replace(strWhere, "_xxx", "_est"), "") & vbCrLf & _
             Replace(StrWherePlMs, "_xxx", "_itsi") & vbCrLf & _
             Replace(strProcessoSel, "_xxx", "_est") & vbCrLf & _
             "       ) AS TabEstoque " & vbCrLf & _
