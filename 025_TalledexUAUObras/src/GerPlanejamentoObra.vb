@@ -142,8 +142,8 @@ Partial Public Class GerPlanejamentoObra
                                     .Item = dr.Field(Of String)("Item_cins"),
                                     .Servico = dr.Field(Of String)("Comp_cins"),
                                     .InsumoPL = dr.Field(Of String)("Ins_cins"),
-                                    .Mes = dr.Field(Of String)("Mes_cins"),
-                                    .MesDate = dr.Field(Of DateTime)("Mes_cins")
+                                    .Mes = CStr(dr("Mes_cins")),
+                                    .MesDate = CDate(dr("Mes_cins"))
                                 }).ToList()
 
                     For Each pl As Planejamento In listaPlanejamento
@@ -282,8 +282,10 @@ Partial Public Class GerPlanejamentoObra
                 End If
 
             Catch ex As Exception
-                ' Any exception in the inner block ends up as this message, not only a missing
-                ' row.
+                ' Only a planned service that was not found ends up as this message; with the
+                ' row loaded, the exception is rethrown.
+                If planTotalInfoDB IsNot Nothing AndAlso planTotalInfoDB.Obra_plt IsNot Nothing Then Throw
+                Resultado.Sucesso = False
                 Resultado.Mensagem = "Não existe serviço planejado para os parâmetros informados, verifique."
             End Try
 
