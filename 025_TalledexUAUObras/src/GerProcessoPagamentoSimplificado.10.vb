@@ -408,11 +408,14 @@ Partial Public Class GerProcessoPagamentoSimplificado
                                         ' returns True. In this branch the quantity is stored as
                                         ' an absolute value, while the same-unit branch below
                                         ' keeps the sign of the link quantity.
-                                        If (convUnid.Converter(Comp.TipoMedida.Quantidade, vinculoItemProcesso.Quantidade, qtdeComPorPlanejamento, ItemProcesso.Unidade, insumos.Unid_ins, casaDecimal.Qtde, False, True, "", "")) Then
-                                            convUnid.Converter(Comp.TipoMedida.Preco, ItemProcesso.Preco, vlComPorPlanejamento, ItemProcesso.Unidade, insumos.Unid_ins, casaDecimal.Preco, False, True, "", "")
+                                        If (convUnid.Converter(Comp.TipoMedida.Quantidade, vinculoItemProcesso.Quantidade, qtdeComPorPlanejamento, ItemProcesso.Unidade, insumos.Unid_ins, casaDecimal.Qtde, False, True, "", "")) AndAlso
+                                           convUnid.Converter(Comp.TipoMedida.Preco, ItemProcesso.Preco, vlComPorPlanejamento, ItemProcesso.Unidade, insumos.Unid_ins, casaDecimal.Preco, False, True, "", "") Then
+                                            itProcSIVinculoPL.Preco_itsi = vlComPorPlanejamento
+                                            itProcSIVinculoPL.Qtde_itsi = Math.Abs(qtdeComPorPlanejamento)
+                                        Else
+                                            itProcSIVinculoPL.Qtde_itsi = vinculoItemProcesso.Quantidade
+                                            itProcSIVinculoPL.Preco_itsi = vinculoItemProcesso.Preco
                                         End If
-                                        itProcSIVinculoPL.Preco_itsi = vlComPorPlanejamento
-                                        itProcSIVinculoPL.Qtde_itsi = Math.Abs(qtdeComPorPlanejamento)
                                     Else
                                         'Caso a unidade do insumo no invoice seja igual a unidade do insumo 1 integra o valor em colar e qtde da planilha pode ser o valor negativo de uma compensação
                                         itProcSIVinculoPL.Preco_itsi = ItemProcesso.Preco
