@@ -90,7 +90,7 @@ Partial Public Class GerProcessoPagamentoSimplificado
                 processo.AcompanharEntrega = 1
                 ' Only requisition origins 3 and 4 copy the payment-days note from the
                 ' requisition.
-                If New Byte() {3, 4}.Contains(CByte(origemRequisicao)) Then
+                If New Integer() {3, 4}.Contains(origemRequisicao) Then
                     infoReqCompra = compReqCompra.ConsultarDadosRequisicaoCompra(processo.Dados_proc.Empresa_proc, processo.Dados_proc.Obra_Proc, processo.numRequisicaoCompra)
                     If infoReqCompra.RowCount <> 0 Then
                         infoPagadora.ObsPag_Ocp = "O pagamento será de: " & infoReqCompra.DiasPgtoAposEmissaoNF_ReqComp & " dia(s) após emissão da NF"
