@@ -70,9 +70,10 @@ Partial Public Class GerProcessoPagamentoSimplificado
                 ' 10.83.
                 totalItensProcesso = FormatNumber(ItemProcesso.Itens_proc.QtdeProc_Item * ItemProcesso.Itens_proc.ValUnitProc_Item, 2)
 
-                ' The rounding leftover is reset for each process item so it never spills into
-                ' another item.
+                ' The rounding leftover and the pending negative share are reset for each process
+                ' item so they never spill into another item.
                 ValCarryOver = 0
+                dblNegativo = 0
 
                 ' Keeps only planning entries linked to this contract item (loteAtual) whose
                 ' service matches the item's input code.
@@ -207,17 +208,19 @@ Partial Public Class GerProcessoPagamentoSimplificado
 
                     ' Ratio of this entry's balance to the whole item's balance. Example: 300 /
                     ' 1200 = 0.25, so a base of 1000 gives a share of 250. When ValorJaUsado is 0
-                    ' or less, the ratio from the previous entry, or 0 at first, is kept.
+                    ' or less, the ratio is 0.
                     If ValorJaUsado > 0 Then
                         lExcedenteItemPl = Dec(ValDiferenca) / Dec(ValorJaUsado)
+                    Else
+                        lExcedenteItemPl = 0
                     End If
 
 
                     'Alterado para para compara por item do planejamento antes Pelo valor qua chega pro serviço no "RetornarValorProcesso" no Processo.
                     lPorcItensProcesso = lExcedenteItemPl * (lPorcItensProcesso)
                     ' A negative share is not stored. It is subtracted from the next entry's share
-                    ' instead. dblNegativo is not reset per process item, so a negative left by
-                    ' one item's last entry reaches the next item's first entry.
+                    ' instead. dblNegativo is reset per process item, so a negative left by one
+                    ' item's last entry does not reach the next item's first entry.
                     lPorcItensProcesso = lPorcItensProcesso + dblNegativo
                     dblNegativo = 0
                     If lPorcItensProcesso < 0 Then
