@@ -146,9 +146,9 @@ Partial Public Class GerProcessoPagamentoSimplificado
 
             '4/8 Aqui tem que pegar o numero da csf e pegar impostos relacionados e calcular corretamente os impostos
             For Each itemdesc In Resultado
-                ' This is the same condition as the final RemoveAll, so only items that will be
-                ' kept get configured.
-                If itemdesc.CodigoImp <> "" And itemdesc.CodigoImp <> "0" And itemdesc.ValorImposto <> 0 Then
+                ' This is the final RemoveAll condition plus a service code, so only kept items
+                ' on an invoice with a service code get configured.
+                If itemdesc.CodigoImp <> "" And itemdesc.CodigoImp <> "0" And itemdesc.ValorImposto <> 0 AndAlso Not String.IsNullOrEmpty(cnumCsf) Then
                     oRSConfImposto = oCodigoServicos.ConsultarParametrosCodigoSRF(CInt(itemdesc.CodigoImp), CInt(cnumCsf))
                     If oRSConfImposto.RecordCount > 0 Then
                         itemdesc.ChqNominal = CStr(oRSConfImposto("Nominal").Value)
