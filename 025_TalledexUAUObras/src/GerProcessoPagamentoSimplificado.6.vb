@@ -383,7 +383,7 @@ Partial Public Class GerProcessoPagamentoSimplificado
                       Documentos.OrdemCompraPO, Documentos.OrdemCompraObra,
                       Documentos.PostarOrdemDePagamento, Documentos.Despesas}.Contains(processo.Dados_proc.TipoDoc_Proc) Then
                 resultadoExec = geradorProcesso.GravarOrdemCompra(processo)
-                AtualizarOrdemCompraAcompEntrega(processo)
+                If resultadoExec.Sucesso Then AtualizarOrdemCompraAcompEntrega(processo)
             End If
 
             If resultadoExec.Sucesso Then _
@@ -438,6 +438,7 @@ Partial Public Class GerProcessoPagamentoSimplificado
                                                                                           processo.DadosProcParam.CasaDecPreco_ProcPar,
                                                                                           processo.Dados_proc.User_Proc,
                                                                                           proximoCodPatrimonio)
+                    If Not resultadoExec.Sucesso Then Return resultadoExec
                 Next
             End If
 
