@@ -125,7 +125,11 @@ Partial Public Class GerProcessoPagamentoSimplificado
                     Dim primeiroMes As Boolean = False
                     'Conferir o valor do Mes Planejamento igual ao mês da Data de Pagamento do processo
 
-                    param = IIf(dadosProcesso.DadosProcParam.ApropDataPgto_procpar, "01/" & dadosProcesso.ListaParcProc.First.DtPagParc_Proc.ToString("MM/yyyy"), itemProcSi.PLMes_itsi)
+                    If dadosProcesso.DadosProcParam.ApropDataPgto_procpar Then
+                        param = "01/" & dadosProcesso.ListaParcProc.First.DtPagParc_Proc.ToString("MM/yyyy")
+                    Else
+                        param = itemProcSi.PLMes_itsi
+                    End If
 
                     ' 0 limits the search to exactly that month, 1 applies no month filter, and 2
                     ' takes that month and all later ones.
