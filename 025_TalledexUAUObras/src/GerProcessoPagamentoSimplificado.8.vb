@@ -71,7 +71,7 @@ Partial Public Class GerProcessoPagamentoSimplificado
                                            c.Servico = rc3.Fields("Servico_pedsi").Value AndAlso
                                            c.CodigoProduto = rc3.Fields("Produto_pedsi").Value AndAlso
                                            c.Item = rc3.Fields("Item_pedsi").Value AndAlso
-                                           c.MesPlanejamento = rc3.Fields("PlMes_pedsi").Value AndAlso
+                                           c.MesPlanejamento = dataPagamento AndAlso
                                            c.NumeroItemContrato = rc3.Fields("ItemContrato_PedSi").Value
                                     End Function)
 
@@ -114,7 +114,7 @@ Partial Public Class GerProcessoPagamentoSimplificado
                             ' existing one.
                             If rc3.RecordCount = rc3.Bookmark Then
                                 If CDec(precoMovFin) <> CDec(qtdeTotalVinculo) Then
-                                    objVinculoPL.Preco = FormatNumber(CDec(objVinculoPL.Preco) + CDec(objItens.Preco - qtdeTotalVinculo), 2)
+                                    objVinculoPL.Preco = FormatNumber(CDec(objVinculoPL.Preco) + CDec(precoMovFin - qtdeTotalVinculo), 2)
                                 End If
                             End If
                         End If
@@ -200,7 +200,7 @@ Partial Public Class GerProcessoPagamentoSimplificado
                                            c.Servico = rc3.Fields("Servico_pedsi").Value AndAlso
                                            c.CodigoProduto = rc3.Fields("Produto_pedsi").Value AndAlso
                                            c.Item = rc3.Fields("Item_pedsi").Value AndAlso
-                                           c.MesPlanejamento = rc3.Fields("PlMes_pedsi").Value AndAlso
+                                           c.MesPlanejamento = dataPagamento AndAlso
                                            c.NumeroItemContrato = rc3.Fields("ItemContrato_PedSi").Value
                                     End Function)
 
@@ -235,7 +235,7 @@ Partial Public Class GerProcessoPagamentoSimplificado
                             ' amount-based link.
                             If rc3.RecordCount = rc3.Bookmark Then
                                 If CDec(precoMovFin) <> CDec(qtdeTotalVinculo) Then
-                                    objVinculoPL.Preco = FormatNumber(CDec(objVinculoPL.Preco) + CDec(objItens.Preco - qtdeTotalVinculo), 2)
+                                    objVinculoPL.Preco = FormatNumber(CDec(objVinculoPL.Preco) + CDec(precoMovFin - qtdeTotalVinculo), 2)
                                 End If
                             End If
                         End If
