@@ -267,7 +267,7 @@ Partial Public Class GerProjecao
             ' One slot per instalment of every measurement, filled in order by contador.
             Dim tamanho As Integer = (numeroMedicoes * numeroPagamentos)
 
-            Dim resultado(tamanho) As ContratosServicos.Classes.ProjecaoMedicao
+            Dim resultado(tamanho - 1) As ContratosServicos.Classes.ProjecaoMedicao
             Dim contador As Integer = 0
             For j = 1 To numeroMedicoes
                 dataMedicao = ger.ProximaData(dataMedicao, tipoVencMedicao, j = 1, 1, empresa, Nothing)
