@@ -300,9 +300,9 @@ Partial Public Class GerProjecao
                 ' contract's projected total, times the total surcharge, rounded to 2 decimals.
                 ' Example: balance 1000, projected total 10000, surcharge 500 gives 50.00. Str
                 ' always writes a period as the decimal separator, so the SQL literals do not
-                ' depend on the culture. A zero projected total with a non-zero surcharge makes
-                ' the SQL divide by zero.
-                .Query.AddResultColumn("case when " & Str(acrescimo) & " = 0 then 0 else CAST(((ValorParc_medpag - COALESCE(ValorMedido_medpag,0)) / " & Str(totalProjetado) & ") * " & Str(acrescimo) & " AS NUMERIC(18,2)) end ", "Acrescimo_medpag")
+                ' depend on the culture. A zero surcharge or a zero projected total gives a share
+                ' of 0.
+                .Query.AddResultColumn("case when " & Str(acrescimo) & " = 0 or " & Str(totalProjetado) & " = 0 then 0 else CAST(((ValorParc_medpag - COALESCE(ValorMedido_medpag,0)) / " & Str(totalProjetado) & ") * " & Str(acrescimo) & " AS NUMERIC(18,2)) end ", "Acrescimo_medpag")
                 ' A missing measured value counts as 0, so an untouched instalment's balance
                 ' equals its full value.
                 .Query.AddResultColumn("ValorParc_medpag - ISNULL(ValorMedido_medpag,0)", "SaldoProjecao")
