@@ -135,7 +135,7 @@ Partial Public Class GerSi
 
                 'Select
                 .Query.AddResultColumn(Repositorio.ItemPedSI.ColumnNames.Insumo_pedsi)
-                .Query.AddResultColumn(Repositorio.Composicoes.ColumnNames.Descr_comp, "DescServico")
+                .Query.AddResultColumn(Repositorio.Composicoes.ColumnNames.Descr_comp, Repositorio.InsumosGeral.ColumnNames.Descr_ins)
                 .Query.AddResultColumn(Repositorio.ItemPedSI.ColumnNames.PlMes_pedsi)
                 .Query.AddResultColumn(Repositorio.ItemPedSI.ColumnNames.Qtde_pedsi)
                 .Query.AddResultColumn(Repositorio.ItemPedSI.ColumnNames.Produto_pedsi)
@@ -339,7 +339,7 @@ Partial Public Class GerSi
                     .Where.Contrato_medpl.Value = contratoPl
                 End If
 
-                If Trim(produtoPl) <> "" Then
+                If produtoPl <> 0 Then
                     .Where.Produto_medpl.Value = produtoPl
                 End If
 
@@ -357,9 +357,9 @@ Partial Public Class GerSi
                 txtConsulta = txtConsulta & repMedPl.DefaultView.Fields(Repositorio.MedicaoPL.ColumnNames.Ins_medpl).Value & "-" & repMedPl.DefaultView.Fields(Repositorio.MedicaoPL.ColumnNames.Mes_medpl).Value & "|"
 
                 For Each projMedpl In lstMedpl
-                    ' The lookup includes the trailing "|" so that a pair is only skipped when its
+                    ' The lookup is enclosed in "|" on both sides so that a pair is only skipped when its
                     ' full "input-month|" text is already present.
-                    If InStr(txtConsulta, projMedpl.Ins_medpl & "-" & projMedpl.Mes_medpl & "|") = 0 Then   'Caso já tenha adicionado a projecao de medicao, não inserir novamente
+                    If InStr("|" & txtConsulta, "|" & projMedpl.Ins_medpl & "-" & projMedpl.Mes_medpl & "|") = 0 Then   'Caso já tenha adicionado a projecao de medicao, não inserir novamente
                         txtConsulta = txtConsulta & projMedpl.Ins_medpl & "-" & projMedpl.Mes_medpl & "|"
                     End If
                 Next
