@@ -89,7 +89,7 @@ Partial Public Class GerSi
 	''' </summary>
 	Public Function CriaSiSaidaMesesSIsItemEstoque(empresa As Int32, obra As String, insumos As List(Of DadosEstoqueRequisicao)) As ResultadoExecucao
 		Try
-			Dim resultadoVALIDACAO As New ResultadoExecucao() With {.Sucesso = False}
+			Dim resultadoVALIDACAO As New ResultadoExecucao() With {.Sucesso = True}
 
 			Dim gerenciadorEstoque As New GerEstoque
 			Dim daoEstoque As New FEstoque
