@@ -261,6 +261,7 @@ Partial Public Class GerSi
 
                 ' Str writes the quantity with a period as the decimal separator, as the SQL
                 ' literal needs.
+                sql.Clear()
                 sql.Append(String.Format("UPDATE PlanServ
                                 SET qdade_pls = {0}
                              WHERE Empresa_pls = {1}
