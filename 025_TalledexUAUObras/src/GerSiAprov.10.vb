@@ -305,10 +305,10 @@ Partial Public Class GerSiAprov
 
                 ' Set again on each process, so only a zero-total process makes the method fail.
                 resultado.Sucesso = True
-                ' Only the first row's total is checked, and a zero total aborts the whole month.
+                ' The process total, used below as divisor, is checked, and a zero total aborts the whole month.
                 ' This return comes before ExecutarComandos, so the commands queued so far,
                 ' including the Volta reset, are not executed here.
-                If processo.First.TotalSiAp = 0 Then
+                If processo.First.TotalSiApDoProcesso = 0 Then
                     resultado.Mensagem = $"O valor total das SIs Aprovadas do processo [{processo.Key.Item3}] são iguais a zero!{vbNewLine}Entre em contato com o suporte da Talledex."
                     resultado.Sucesso = False
                     Return resultado
