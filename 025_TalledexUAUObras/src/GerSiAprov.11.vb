@@ -271,6 +271,7 @@ Partial Public Class GerSiAprov
         ' The key list is built only in list mode. Otherwise it stays empty, and the query filters
         ' by the individual parameters instead.
         Dim chave As String = String.Empty
+        Dim chaveSemInsumo As String = String.Empty
         Dim insumoPlNaChave As Boolean
         Try
             If (executarPorLista) Then
@@ -280,14 +281,17 @@ Partial Public Class GerSiAprov
                         ' Each key is fields joined with "|", and keys are separated by ",". A
                         ' value containing either character would shift the split.
                         chave += $"{empresa}|{obra}|{item.Prod_si}|{item.Contrato_si}|{item.Item_si}|{item.Comp_si}|{item.Ins_si},"
-                        ' The flag ends as whatever the last item set, so the last item alone
-                        ' decides whether the query matches on input.
+                        ' Items with an input are queried matching on input; items without one
+                        ' are queried separately.
                         insumoPlNaChave = True
                     Else
-                        chave += $"{empresa}|{obra}|{item.Prod_si}|{item.Contrato_si}|{item.Item_si}|{item.Comp_si},"
-                        insumoPlNaChave = False
+                        chaveSemInsumo += $"{empresa}|{obra}|{item.Prod_si}|{item.Contrato_si}|{item.Item_si}|{item.Comp_si},"
                     End If
                 Next
+                If chave = String.Empty Then
+                    chave = chaveSemInsumo
+                    chaveSemInsumo = String.Empty
+                End If
                 ' Drops the trailing comma. An empty _listaSIGerar gives Length - 1 = -1, and
                 ' Remove then throws ArgumentOutOfRangeException.
                 chave = chave.Remove(chave.Length - 1, 1)
@@ -298,6 +302,13 @@ Partial Public Class GerSiAprov
                 AtualizaPorcentItemProcSi(rs.Fields("Empresa_itsi").Value, rs.Fields("Obra_itsi").Value, rs.Fields("NumProc_itsi").Value, moedaAtiva, ContextoSeguranca.UsuarioUAU, False, False, True, 0, FechamentoAutomatico.fecSim, True, False)
                 rs.MoveNext()
             End While
+            If chaveSemInsumo <> String.Empty Then
+                rs = ConsultarProcComAcrescimoDescPorInsumoPlInativos(empresa, obra, chaveSemInsumo.Remove(chaveSemInsumo.Length - 1, 1), False, servico, itemPL, contrato, produto, insumo)
+                While Not rs.EOF
+                    AtualizaPorcentItemProcSi(rs.Fields("Empresa_itsi").Value, rs.Fields("Obra_itsi").Value, rs.Fields("NumProc_itsi").Value, moedaAtiva, ContextoSeguranca.UsuarioUAU, False, False, True, 0, FechamentoAutomatico.fecSim, True, False)
+                    rs.MoveNext()
+                End While
+            End If
         Catch ex As Exception
             Throw
         End Try
