@@ -113,11 +113,11 @@ Partial Public Class GerSiAprov
                         siAplicar = ValorAtualizar
                         ValorAtualizar = 0
                     Else
-                        ' Here the amount applied is what remains after taking off this event, not
-                        ' the event itself. Example: 500 left and an event of 120.456 give 379.54
-                        ' both remaining and applied.
+                        ' Here the amount applied is the event itself, rounded to cents, and it is
+                        ' taken off what remains. Example: 500 left and an event of 120.456 give
+                        ' 120.46 applied and 379.54 remaining.
                         ValorAtualizar -= Math.Round(valorDoEventoSI, 2)
-                        siAplicar = Round(ValorAtualizar, 2, MidpointRounding.AwayFromZero)
+                        siAplicar = Math.Round(valorDoEventoSI, 2)
                     End If
 
                     If siAplicar > 0 Then
