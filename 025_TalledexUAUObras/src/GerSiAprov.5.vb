@@ -41,10 +41,13 @@ Partial Public Class GerSiAprov
                         ' The target row is the item on the first day of the payment month, not
                         ' the item's own month.
                         strDataPagamento = "01/" & pParcProc.DtPagParc_Proc.ToString("MM/yyyy")
-                        ' Looks up the item whose month equals the payment date. When that item's
+                        ' Looks up this item in the first day of the payment month. When that item's
                         ' remaining cost is below the share, the share is capped to it and no
                         ' discount is moved.
-                        i = vListaItemProcSI.FindIndex(Function(x) x.PLMes_itsi = pParcProc.DtPagParc_Proc)
+                        i = vListaItemProcSI.FindIndex(Function(x) x.PLMes_itsi = New DateTime(pParcProc.DtPagParc_Proc.Year, pParcProc.DtPagParc_Proc.Month, 1) AndAlso
+                                                           x.InsumoPL_itsi = itemSI.InsumoPL_itsi AndAlso x.InsumoProc_itsi = itemSI.InsumoProc_itsi AndAlso
+                                                           x.Prod_itsi = itemSI.Prod_itsi AndAlso x.Contrato_itsi = itemSI.Contrato_itsi AndAlso
+                                                           x.Item_itsi = itemSI.Item_itsi AndAlso x.Comp_itsi = itemSI.Comp_itsi)
                         If Not i = -1 Then
                             vValorSIItem = (vListaItemProcSI.Item(i).Qtde_itsi * vListaItemProcSI.Item(i).Preco_itsi - vListaItemProcSI.Item(i).ValParcelaExcluida_itsi + vListaItemProcSI.Item(i).ValAcrescimo_itsi).Round(2, MidpointRounding.AwayFromZero)
                             If vValorSIItem < vValor Then
