@@ -88,13 +88,13 @@ Partial Public Class GerSiAprov
                     "PorcItem_itsi = " & Str(porcItemVinc) & " " &
                     "WHERE Empresa_itsi = " & itemProcSi2.DefaultView.Fields("Empresa_itsi").Value &
                     "    AND NumProc_itsi = " & itemProcSi2.DefaultView.Fields("NumProc_itsi").Value &
-                    "    AND Obra_itsi = '" & itemProcSi2.DefaultView.Fields("Obra_itsi").Value & "'" &
-                    "    AND InsumoProc_itsi = '" & itemProcSi2.DefaultView.Fields("InsumoProc_itsi").Value & "'" &
-                    "    AND Item_itsi = '" & itemProcSi2.DefaultView.Fields("Item_itsi").Value & "'" &
+                    "    AND Obra_itsi = '" & Replace(CStr(itemProcSi2.DefaultView.Fields("Obra_itsi").Value), "'", "''") & "'" &
+                    "    AND InsumoProc_itsi = '" & Replace(CStr(itemProcSi2.DefaultView.Fields("InsumoProc_itsi").Value), "'", "''") & "'" &
+                    "    AND Item_itsi = '" & Replace(CStr(itemProcSi2.DefaultView.Fields("Item_itsi").Value), "'", "''") & "'" &
                     "    AND Prod_itsi = " & itemProcSi2.DefaultView.Fields("Prod_itsi").Value &
                     "    AND Contrato_itsi = " & itemProcSi2.DefaultView.Fields("Contrato_itsi").Value &
-                    "    AND Comp_itsi = '" & itemProcSi2.DefaultView.Fields("Comp_itsi").Value & "'" &
-                    "    AND InsumoPL_itsi = '" & itemProcSi2.DefaultView.Fields("InsumoPL_itsi").Value & "'" &
+                    "    AND Comp_itsi = '" & Replace(CStr(itemProcSi2.DefaultView.Fields("Comp_itsi").Value), "'", "''") & "'" &
+                    "    AND InsumoPL_itsi = '" & Replace(CStr(itemProcSi2.DefaultView.Fields("InsumoPL_itsi").Value), "'", "''") & "'" &
                     "    AND PLMes_itsi = '" & Format(itemProcSi2.DefaultView.Fields("PLMes_itsi").Value, "MM/dd/yyyy") & "'"
                 ' Adiciona o comando de atualização.
                 projDao.AdicionarComando(sql)
@@ -328,6 +328,7 @@ Partial Public Class GerSiAprov
 
         Try
             sqlSB.AppendLine(sqlExclusao + " WHERE Empresa_itsi = " & empresa & "   AND Obra_itsi = '" & Replace(obra, "'", "''") & "' AND CAST(Qtde_itsi * Preco_itsi AS NUMERIC(18,2)) = 0  AND tabAdContSi.Empresa_AdSi IS NULL ")
+            sqlSB.AppendLine(whereComp) ' Repassa o where já configurado da função
             EliminarAdContSiMed(sqlSB.ToString)
             EliminarAdContSi(sqlSB.ToString)
             EliminarProcVinc(sqlSB.ToString)
