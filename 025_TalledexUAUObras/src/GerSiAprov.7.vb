@@ -415,11 +415,16 @@ Partial Public Class GerSiAprov
                 If CDate(dtOrigem).ToString("MM/yyyy") <> rsParcPai.DtPagParc_Proc.ToString("MM/yyyy") Then
                     aprop.ProcessoVinculado = True
                     aprop.executarAtualizarItemProcSI = executarAtualItemProcSI
-                    aprop.ValidarAlteracao(empresa, obra, numProc,
+                    Dim resAlteracao As Comp.ResultadoExecucao = aprop.ValidarAlteracao(empresa, obra, numProc,
                                     "01/" & CDate(dtOrigem).ToString("MM/yyyy"),
                                     "01/" & rsParcPai.DtPagParc_Proc.ToString("MM/yyyy"),
                                     valProc, True, "", False)
-                    aprop.EfetivarAlteracao(moeda, usuario, False, False, "")
+                    If resAlteracao.Sucesso Then
+                        resAlteracao = aprop.EfetivarAlteracao(moeda, usuario, False, False, "")
+                    End If
+                    If resAlteracao.Sucesso = False Then
+                        Throw New Exception(resAlteracao.Mensagem)
+                    End If
 
                     ' Items left at zero by the move are removed afterwards.
                     EliminarItemProcSIZero(empresa, obra, numProc, 0, False, "")
@@ -522,6 +527,12 @@ Partial Public Class GerSiAprov
 
             If resultado.Sucesso = False Then
                 msg = "Data de prorrogação da parcela " & numParcelas & " Do processo " & numProc & ", Obra " & obra & " não foi alterada." & resultado.Mensagem
+                If objMes.PossuiMesObraFechado AndAlso objMes.ListSIMesReaberto.Count Then
+                    Dim resRefechar As Comp.ResultadoExecucao = objMes.FecharMesesReabertos()
+                    If resRefechar.Sucesso = False Then
+                        msg &= vbNewLine & "Não foi possível refechar o mês automaticamente. " & vbNewLine & vbNewLine & resRefechar.Mensagem
+                    End If
+                End If
                 resultado.LimparMensagem()
                 resultado.AddMensagem(msg)
                 Return resultado
