@@ -138,6 +138,8 @@ Partial Public Class GerSiAprov
                                                  Dec(QdeSiG2Preta), Dec(VlSiG2Preta), rsAdContSiTemp.Fields("g1g2_tmp").Value, usuario, False, 0, 0,
                                                  msgValLimitPlnt, False, "", False, True)
 
+                        If resultado.Sucesso = False Then Return resultado
+
                         'Para este caso não controla contrato para adiantamento 21/02/2024
                         gerAdContrato.AtualizarValoresVinculosDeContrato(empresa, contrato, VlSiG2Preta, rsAdContSiTemp.Fields("serv_tmp").Value, rsAdContSiTemp.Fields("item_tmp").Value, rsAdContSiTemp.Fields("contrato_tmp").Value, rsAdContSiTemp.Fields("produto_tmp").Value, rsAdContSiTemp.Fields("ins_tmp").Value)
 
