@@ -312,9 +312,9 @@ Partial Public Class GerSiAprov
                 dsItemProcSI.Filter = "PlMes_itsi = '" & CDate(dataParcela.ToString) & "'"
 
                 While Not dsItemProcSI.DefaultView.EOF
-                    ' The month total adds unit prices, not quantity times price. Example:
-                    ' prices 30 and 70 give shares of 0.3 and 0.7 whatever the quantities are.
-                    totalGeralPorMes += MetodosGerais.Dbl(dsItemProcSI.DefaultView.Fields("Preco_itsi").Value)
+                    ' The month total adds quantity times price. Example:
+                    ' line values 30 and 70 give shares of 0.3 and 0.7.
+                    totalGeralPorMes += MetodosGerais.Dbl(dsItemProcSI.DefaultView.Fields("Qtde_itsi").Value) * MetodosGerais.Dbl(dsItemProcSI.DefaultView.Fields("Preco_itsi").Value)
                     dsItemProcSI.DefaultView.MoveNext()
                 End While
 
@@ -341,7 +341,7 @@ Partial Public Class GerSiAprov
                 ' the item's stored Porc_itsi is used instead. A zero-price row in a dated
                 ' month falls back the same way.
                 If (totalGeralPorMes > 0) Then
-                    porcentagemSI = MetodosGerais.Dbl(dsw.Preco_itsi) / MetodosGerais.Dbl(totalGeralPorMes)
+                    porcentagemSI = MetodosGerais.Dbl(dsw.Qtde_itsi * dsw.Preco_itsi) / MetodosGerais.Dbl(totalGeralPorMes)
                 End If
                 'Informa dados do Valor de Desconto no Item bem como aplica o arredondamento do mesmo
                 If {1, -1}.Contains(tipo) Then
@@ -580,12 +580,12 @@ Partial Public Class GerSiAprov
 
             If (valorLiquido < 0) Then
                 valorRestante = valorLiquido
-                ' Setting the discount to the gross value leaves the net equal to the
-                ' surcharge, which the check before this one has already made non-negative.
+                ' Setting the discount to the gross value plus the surcharge leaves the net
+                ' at zero.
                 ' The excess discount then moves to earlier items with a positive net.
                 ' Example: gross 10.00, discount 10.03 and no surcharge gives a net of -0.03,
                 ' so the discount becomes 10.00 and three earlier items each get +0.01.
-                infoItemProcSI.ValDesconto_itsi = (infoItemProcSI.Qtde_itsi * infoItemProcSI.Preco_itsi)
+                infoItemProcSI.ValDesconto_itsi = (infoItemProcSI.Qtde_itsi * infoItemProcSI.Preco_itsi) + infoItemProcSI.ValAcrescimo_itsi
 
                 For i = listItemProcSI.Count - 1 To 0 Step -1
 
@@ -681,7 +681,7 @@ Partial Public Class GerSiAprov
                     'Regra elaborada para zerar a diferença centesimal no último Item com Desconto alterado
                     If (ultimoReg) Then
                         If _valorDeAjusteSis.Sum(Function(si) MetodosGerais.Round(si.Valor, 2, MidpointRounding.AwayFromZero)) > MetodosGerais.Round(ValorAnterior - ValorAlterado, 2, MidpointRounding.AwayFromZero) Then
-                            _valorDeAjusteSis(indice).Valor += (MetodosGerais.Round(ValorAnterior, 2, MidpointRounding.AwayFromZero) - _valorDeAjusteSis.Sum(Function(si) MetodosGerais.Round(si.Valor, 2, MidpointRounding.AwayFromZero)))
+                            _valorDeAjusteSis(indice).Valor += (MetodosGerais.Round(ValorAnterior - ValorAlterado, 2, MidpointRounding.AwayFromZero) - _valorDeAjusteSis.Sum(Function(si) MetodosGerais.Round(si.Valor, 2, MidpointRounding.AwayFromZero)))
                         End If
                     End If
                 End If
