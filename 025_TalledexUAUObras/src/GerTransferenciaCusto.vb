@@ -703,9 +703,11 @@ Public Class GerTransferenciaCusto
                     ' Validation has already rejected such rows during import.
                     If pos <> -1 Then
                         ' The destination details are taken from the first planned insumo with the
-                        ' same insumo, empresa and obra. The obra comparison here is
+                        ' same insumo, service, item, empresa and obra. The obra comparison here is
                         ' case-sensitive.
                         listaPlanTransfDest = listaPlanDest.Where(Function(x) x.InsumoDestino.ToUpper = planExcel.InsumoDestino.ToUpper And
+                                                                                x.ServicoDestino.ToUpper = planExcel.ServicoDestino.ToUpper And
+                                                                                x.ItemDestino = planExcel.ItemDestino And
                                                                                 x.Empresa = planExcel.Empresa And
                                                                                 x.ObraDestino = planExcel.ObraDestino).ToList
                         listaPlanTransf(pos).InsumoDestino = planExcel.InsumoDestino
