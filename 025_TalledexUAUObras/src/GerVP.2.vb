@@ -140,7 +140,7 @@ Partial Public Class GerVP
                 infoPV = Nothing
 
                 'PLANVENPROD *********************************************************************************************************************************************
-                Dim Venda As Integer
+                Dim Venda As Integer = 0
 
 
                 indicePlVP = listaPlanVenProd.FindIndex(AddressOf itemVp.BuscarPlVenProd)
@@ -252,6 +252,7 @@ Partial Public Class GerVP
                     ' after every other use of the item quantity.
                     lQtdeInsumo += listaPlanProd(indicePlVP).QtdeVen_ppl
                     AdicionarComando(MontarUpdatePlanProd(listaPlanProd(indicePlVP), lQtdeInsumo))
+                    listaPlanProd(indicePlVP).QtdeVen_ppl = lQtdeInsumo
                 End If
 
                 _EventosAcoesValue.onExecutarAcao("Gerando a VP interna...", listaVp.Itens.IndexOf(itemVp), listaVp.Itens.Count)
@@ -264,6 +265,7 @@ Partial Public Class GerVP
             Dim objRetorno As Comp.ResultadoExecucao = ExecutarComandos(False)
 
             If objRetorno.Sucesso = False Then
+                resultado.Sucesso = False
                 ' On failure, the message asks the user to run the generation again.
                 resultado.Mensagem = "Por favor, execute novamente a geração de SI, pois ocorreu uma falha na execução atual!"
                 Return resultado
@@ -353,8 +355,8 @@ Partial Public Class GerVP
             sql.AppendLine("INSERT INTO PlanVenProd ( Empresa_pv,Obra_pv,Mes_pv,Prod_pv,Contrato_pv,Plano_pv,NVen_pv,DtVen_pv,qdade_pv,Preco_pv,
                                                    QtdeVen_pv,ObraSi_pv,InsumoSI_pv,Anexos_pv,UsrCad_pv,DataCad_pv,EmpresaSi_pv,NumVenda_pv,Status_pv )")
 
-            sql.AppendFormat(" VALUES({0}, '{1}', '{2}', '{3}', {4}, '{5}', {6}, '{7}', {8}, {9}, {10}, '{11}', '{12}', {13}, '{14}', '{15}', {16}, {17}, {18})", info.Empresa_pv, EscaparTextoSql(info.Obra_pv), info.Mes_pv.ToString("MM/dd/yyyy"), info.Prod_pv, info.Contrato_pv, EscaparTextoSql(info.Plano_pv), info.NVen_pv,
-                info.DtVen_pv.ToString("MM/dd/yyyy"), Str(info.Qdade_pv), Str(info.Preco_pv), Str(info.QtdeVen_pv), If(IsNothing(info.ObraSi_pv), "null", EscaparTextoSql(info.ObraSi_pv)), If(IsNothing(info.InsumoSI_pv), "null", EscaparTextoSql(info.InsumoSI_pv)), "null", EscaparTextoSql(info.UsrCad_pv), info.DataCad_pv.ToString("MM/dd/yyyy"),
+            sql.AppendFormat(" VALUES({0}, '{1}', '{2}', '{3}', {4}, '{5}', {6}, '{7}', {8}, {9}, {10}, {11}, {12}, {13}, '{14}', '{15}', {16}, {17}, {18})", info.Empresa_pv, EscaparTextoSql(info.Obra_pv), info.Mes_pv.ToString("MM/dd/yyyy"), info.Prod_pv, info.Contrato_pv, EscaparTextoSql(info.Plano_pv), info.NVen_pv,
+                info.DtVen_pv.ToString("MM/dd/yyyy"), Str(info.Qdade_pv), Str(info.Preco_pv), Str(info.QtdeVen_pv), If(IsNothing(info.ObraSi_pv), "null", "'" & EscaparTextoSql(info.ObraSi_pv) & "'"), If(IsNothing(info.InsumoSI_pv), "null", "'" & EscaparTextoSql(info.InsumoSI_pv) & "'"), "null", EscaparTextoSql(info.UsrCad_pv), info.DataCad_pv.ToString("MM/dd/yyyy"),
                 If(IsNothing(info.EmpresaSi_pv), "null", info.EmpresaSi_pv), If(IsNothing(info.GetValueColumn("NumVenda_pv")), "null", info.NumVenda_pv), info.Status_pv)
 
             Return sql.ToString
