@@ -263,10 +263,11 @@ Partial Public Class GerVP
             pvp.ExecuteSql(sSql)
 
             ' An INSERT without a column list needs NumControl to have exactly these two columns
-            ' in this order. Only keys with no control row yet are added, starting at 1, so
+            ' in this order. Only keys with no control row yet are added, set to the highest
+            ' NVen_pv in use, so
             ' running this after the UPDATE leaves the rows just updated as they are.
             sSql = String.Format("INSERT INTO NumControl
-                        SELECT DISTINCT 'VP-' + cast(pvp.Empresa_pv AS VARCHAR(10)) + '-' + cast(pvp.Obra_pv AS VARCHAR(10)) + '-' + replace(CONVERT(varchar, pvp.Mes_pv, 101), '/', '') + '-' + CAST(pvp.Prod_pv AS VARCHAR(10)) + '-' + CAST(pvp.Contrato_pv AS VARCHAR(10)) chave, 1 ultimoNum
+                        SELECT 'VP-' + cast(pvp.Empresa_pv AS VARCHAR(10)) + '-' + cast(pvp.Obra_pv AS VARCHAR(10)) + '-' + replace(CONVERT(varchar, pvp.Mes_pv, 101), '/', '') + '-' + CAST(pvp.Prod_pv AS VARCHAR(10)) + '-' + CAST(pvp.Contrato_pv AS VARCHAR(10)) chave, MAX(pvp.NVen_pv) ultimoNum
                         FROM  PlanVenProd          pvp
                         LEFT JOIN NumControl AS nc ON nc.Chave_Nc = 'VP-' + cast(pvp.Empresa_pv AS VARCHAR(10)) + '-' + cast(pvp.Obra_pv AS VARCHAR(10)) + '-' + replace(CONVERT(varchar, pvp.Mes_pv, 101), '/', '') + '-' + CAST(pvp.Prod_pv AS VARCHAR(10)) + '-' + CAST(pvp.Contrato_pv AS VARCHAR(10))
                         WHERE  pvp.Empresa_pv = {0}  
@@ -274,7 +275,8 @@ Partial Public Class GerVP
                         AND pvp.Prod_pv = {2}
                         AND pvp.Contrato_pv = {3}
                         AND pvp.Mes_pv = '{4}'
-                        AND nc.Chave_Nc IS NULL", Empresa, Replace(Obra, "'", "''"), Produto, Contrato, mes.ToString("MM/dd/yyyy"))
+                        AND nc.Chave_Nc IS NULL
+                        GROUP BY pvp.Empresa_pv, pvp.Obra_pv, pvp.Prod_pv, pvp.Contrato_pv, pvp.Mes_pv", Empresa, Replace(Obra, "'", "''"), Produto, Contrato, mes.ToString("MM/dd/yyyy"))
             pvp.ExecuteSql(sSql)
 
         Catch ex As Exception
