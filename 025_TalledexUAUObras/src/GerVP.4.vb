@@ -107,7 +107,7 @@ Partial Public Class GerVP
             ' months.
             sb.Append(" UPDATE PlanProd Set QtdeVen_ppl = QtdeVen_ppl - Qdade_pv")
             sb.Append(" FROM PlanProd")
-            sb.Append("    INNER JOIN(" & sbSubQuery.ToString() & ") AS Resultado")
+            sb.Append("    INNER JOIN( SELECT Empresa_pv, Obra_pv, Prod_pv, Contrato_pv, COALESCE(SUM(Qdade_pv), 0) AS Qdade_pv FROM " & tables & " WHERE " & where & " GROUP BY Empresa_pv, Obra_pv, Prod_pv, Contrato_pv) AS Resultado")
             sb.Append(" ON Empresa_ppl = Empresa_pv")
             sb.Append(" AND Obra_ppl = Obra_pv")
             sb.Append(" AND Contrato_ppl = Contrato_pv")
