@@ -308,7 +308,7 @@ Partial Public Class GerVP
                     ' The index is looked up only when it differs from the previous model's index.
                     ' Otherwise the flag from the earlier lookup is reused.
                     If (lc_IdxAnterior <> ModeloVenda.IdxReajuste) Then
-                        Indices.DefaultView.Find("cod_idx = '" & ModeloVenda.IdxReajuste & "'", 0, UAUADODB.SearchDirectionEnum.adSearchForward)
+                        Indices.DefaultView.Find("cod_idx = '" & ModeloVenda.IdxReajuste & "'", 0, UAUADODB.SearchDirectionEnum.adSearchForward, UAUADODB.BookmarkEnum.adBookmarkFirst)
                         If Indices.DefaultView.EOF Then
                             ' An index that is not among the active ones with values is treated
                             ' with flag "1".
