@@ -307,6 +307,12 @@ Partial Public Class GerVP
 
             If Not rsDados.EOF Then
 
+                msgRetorno = ""
+
+                Do While Not rsDados.EOF
+
+                    mesSubsequenteAux = mesFechamento
+
                 Do While True
                     ' Steps forward from the closing month by the month gap between mesFechamento
                     ' and mesSubsequente. With a gap of one, the candidates are the closing month
@@ -314,8 +320,8 @@ Partial Public Class GerVP
                     mesSubsequenteAux = mesSubsequenteAux.AddMonths(DateDiff(DateInterval.Month, mesFechamento, Date.Parse(mesSubsequente)))
                     ' Never goes past the product's end month. Once the candidate reaches or
                     ' passes the Dfim_ppl month, the target becomes day 1 of that month, even if
-                    ' that month is already closed. The target is computed once, from the first
-                    ' row's Dfim_ppl, and is used for every row in the loop below.
+                    ' that month is already closed. The target is computed for each row, from
+                    ' that row's own Dfim_ppl.
                     If DateDiff(DateInterval.Month, CDate(rsDados("Dfim_ppl").Value), mesSubsequenteAux) >= 0 Then
                         ' The string is built as day/month/year, so CDate reads it correctly only
                         ' under a culture that parses dates in that order.
@@ -328,10 +334,6 @@ Partial Public Class GerVP
                         Exit Do
                     End If
                 Loop
-
-                msgRetorno = ""
-
-                Do While Not rsDados.EOF
 
                     ' Plans ending in '*' go through VoltaVPInterna and get neither a new sale
                     ' number nor the zero-quantity cleanup. Appending "" lets a null Plano_pv be
