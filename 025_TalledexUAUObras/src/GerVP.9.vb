@@ -234,7 +234,7 @@ Partial Public Class GerVP
 	                                    and pr.Venda_pr = p.NVen_pv
                                         AND pr.DtVen_Pr = p.DtVen_pv
                                     INNER JOIN Insumos I
-	                                    ON p.Empresa_pv = i.Empresa_ins
+	                                    ON p.EmpresaSi_pv = i.Empresa_ins
 	                                    AND p.Obrasi_pv = i.obra_ins
 	                                    AND p.InsumoSI_pv = i.cod_ins 
                                     WHERE pr.Empresa_pr IS NULL
