@@ -128,6 +128,7 @@ Partial Public Class GerValidacoesProcessoPagamento
                                         AND InsumoProc_itsi = '{3}'
                                      ORDER BY PLMes_itsi DESC ", rsRef.Fields("Empresa_item").Value, Convert.ToString(rsRef.Fields("ObraProc_Item").Value).Replace("'", "''"), rsRef.Fields("NumProc_item").Value, Convert.ToString(rsRef.Fields("CodInsProc_item").Value).Replace("'", "''")))
                         rsItens = objSqlEntity.LoadSqlRecordset(strSql.ToString)
+                        Dim decDiferencaItem As Decimal = decDiferenca
 
                         While Not rsItens.EOF
 
@@ -137,10 +138,11 @@ Partial Public Class GerValidacoesProcessoPagamento
 
                             ' The quantity difference is converted from the process unit to the
                             ' planning input's unit. If the conversion returns zero, the
-                            ' unconverted difference is kept. decDiferenca is overwritten here, so
-                            ' the next link of the same item starts from the converted value.
+                            ' unconverted difference is kept. decDiferenca is overwritten here, but
+                            ' each link of the same item starts from the unconverted value.
                             If iProcesso = MetodosGerais.TipoConsultaProcesso.Normal AndAlso rsRef.Fields("G1G2_Ins").Value = 1 Then
                                 novoValor = 0
+                                decDiferenca = decDiferencaItem
 
                                 gerConversao.Converter(0, decDiferenca, novoValor, rsRef.Fields("UnidProc_Item").Value, rsItens.Fields("Unid_ins").Value)
                                 If novoValor <> 0 Then
