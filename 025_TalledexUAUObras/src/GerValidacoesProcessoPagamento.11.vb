@@ -39,9 +39,9 @@ Partial Public Class GerValidacoesProcessoPagamento
 
             'percorre o processo
             Do While itensProc.DefaultView.EOF = False
-                ' itensContrato is not moved back to its first row between process items. The
-                ' inner loop walks the contract rows once in total, and later process items only
-                ' see the rows left before EOF.
+                ' itensContrato goes back to its first row for each process item, so the inner
+                ' loop walks every contract row for each of them.
+                itensContrato.Rewind()
                 Dim itemcontproc As Object = itensProc.ItemContProc_Item
                 Dim insumoProc As Object = itensProc.CodInsProc_Item
 
@@ -259,7 +259,7 @@ Partial Public Class GerValidacoesProcessoPagamento
                 ' accumulated: the first row gives 5 < 6 and the second gives 8 >= 6, so the
                 ' method succeeds there.
                 If rs.Fields("G1G2_ins").Value = 1 Then
-                    acumAtualAprov = somaQtdPendenteSI
+                    acumAtualAprov = Format(quantidadeValorAprov, FrmtQTDECota)
                     somaQtdPendenteValorAprov = somaQtdPendenteValorAprov + Format(rs.Fields("SomaQdade").Value, FrmtQTDECota)
                 Else
                     acumAtualAprov = Format(quantidadeValorAprov, "")
@@ -432,11 +432,11 @@ Partial Public Class GerValidacoesProcessoPagamento
             sql.Append(String.Format(" AND Tipo_Acd = {0}", tipo))
 
             If Not String.IsNullOrEmpty(tipoAcresDesc) Then
-                sql.Append(String.Format(" AND TipoAcrescDesc_acd = {0}", tipo))
+                sql.Append(String.Format(" AND TipoAcrescDesc_acd = {0}", tipoAcresDesc))
             End If
 
             If Not String.IsNullOrEmpty(tipoImpostos) Then
-                sql.Append(String.Format(" AND TipoImposto_procPar IN ({0})", tipo))
+                sql.Append(String.Format(" AND TipoImposto_procPar IN ({0})", tipoImpostos))
             End If
 
             Return sql.ToString()
