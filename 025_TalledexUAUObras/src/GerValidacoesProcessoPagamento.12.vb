@@ -189,7 +189,7 @@ Partial Public Class GerValidacoesProcessoPagamento
                                 _str.Clear()
                                 _str.Append(
                             String.Format(CultureInfo.CurrentCulture, " INSERT INTO AcrescDesc_Proc ({0}) VALUES ({1} , {2}, {3}, {4} , {5})", _campos, _valores _
-                                          , _numero, i, Str(somatoria), If(insereClean, calcularDesconto, "NULL")))
+                                          , _numero, i, Str(ArredN((Convert.ToDouble(valor) / vetorDadosTipoAcres(i, 2) * vetorDadosTipoAcres(i, 0)), 2)), If(insereClean, calcularDesconto, "NULL")))
 
                                 _ent.ExecuteSql(_str.ToString, Nothing, CommandTypeEnum.adCmdText, 0)
                             End If
@@ -214,7 +214,7 @@ Partial Public Class GerValidacoesProcessoPagamento
                                                  And NumProc_Acd = {3}
                                                  And NumParc_Acd = {4}
                                                  And Tipo_Acd = {5}
-                                                 And TipoAcrescDesc_acd = {6}", somatoria, codigoEmpresa, TextoLiteralSql(codigoObra) _
+                                                 And TipoAcrescDesc_acd = {6}", Str(somatoria), codigoEmpresa, TextoLiteralSql(codigoObra) _
                                                  , numeroProcesso, numeroParcelas, tipo, tipoAcresDesc))
 
                         _ent.ExecuteSql(_str.ToString, Nothing, CommandTypeEnum.adCmdText, 0)
