@@ -473,7 +473,7 @@ Partial Public Class GerValidacoesProcessoPagamento
 
             ' A missing or empty list returns before the company configuration is read.
             If listaParcelas Is Nothing OrElse listaParcelas.Count = 0 Then
-                Return resultado
+                Return resultadoFinal
             End If
 
             ' The configuration is read for the company of the first parcel only, and only the
