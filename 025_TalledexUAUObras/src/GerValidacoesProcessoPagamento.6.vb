@@ -223,7 +223,7 @@ Partial Public Class GerValidacoesProcessoPagamento
                 If Not IsNothing(itemDescontoVinculado.Dados_proc) Then
 
                     'Validações do processo
-                    Dim custoFornecedor = fornecedoresDAL.ConsultarFornecedorProcPagamento(empresaProc, itemDescontoVinculado.Dados_proc.CodForn_Proc)
+                    Dim custoFornecedor = fornecedoresDAL.ConsultarFornecedorProcPagamento(itemDescontoVinculado.Dados_proc.Empresa_proc, itemDescontoVinculado.Dados_proc.CodForn_Proc)
 
                     'Fornecedor não cadastrado na tabela FORN ou não está qualificado
                     If custoFornecedor.RowCount.Equals(0) Then
