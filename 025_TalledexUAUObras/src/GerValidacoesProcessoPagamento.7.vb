@@ -202,8 +202,8 @@ Partial Public Class GerValidacoesProcessoPagamento
                         strSql = strSql & " AND StatusParc_Proc <> 2 "
                     End If
                     strSql = strSql & "   GROUP BY Num_Proc, Empresa_Proc, Obra_Proc, NumParc_proc "
-                    ' UNION drops identical rows, so an installment number that appears in both
-                    ' tables with the same total is counted once.
+                    ' UNION drops identical rows, so a paid installment that stays in Parc_Proc
+                    ' with status 2 and its ContasPagas rows are counted once.
                     strSql = strSql & " UNION "
                     strSql = strSql & "   SELECT Empresa_pag AS Empresa, ObraProc_pag AS Obra, NumProc_pag AS Processo " &
                          ", NumParc_pag AS Parcela, SUM(CAST(COALESCE(((ValorProc_pag - AcrescParc_pag) + DescParc_pag), 0) AS NUMERIC(18,2))) AS TotalParcela" &
@@ -742,7 +742,7 @@ Partial Public Class GerValidacoesProcessoPagamento
                      "                     CAST(COALESCE(SUM(Qtde_Itv * PrecoProc_Itv),0) AS NUMERIC(18,2)) AS TotalItVenda " &
                      "                 FROM ItensVenda " &
                      "                 WHERE Empresa_itv = " & adFile.Fields("Empresa_vpv").Value &
-                     "                   AND Obra_Itv = '" & adFile.Fields("ObraVen_vpv").Value & "'" &
+                     "                   AND Obra_Itv = '" & Replace(CStr(adFile.Fields("ObraVen_vpv").Value), "'", "''") & "'" &
                      "                   AND NumVend_Itv = " & adFile.Fields("Venda_vpv").Value &
                      "                GROUP BY Empresa_itv, Obra_Itv, NumVend_Itv " &
                      "     ) TabItensVenda " &
@@ -750,7 +750,7 @@ Partial Public Class GerValidacoesProcessoPagamento
                         "        AND Obra_Itv = Obra_ven " &
                         "        AND NumVend_Itv = Num_Ven " &
                      "  WHERE Empresa_ven = " & adFile.Fields("Empresa_vpv").Value & " " &
-                        "    AND Obra_Ven = '" & adFile.Fields("ObraVen_vpv").Value & "' " &
+                        "    AND Obra_Ven = '" & Replace(CStr(adFile.Fields("ObraVen_vpv").Value), "'", "''") & "' " &
                         "    AND Num_Ven = " & adFile.Fields("Venda_vpv").Value & " " &
                         "    AND (CAST(COALESCE(ValorTot_ven,0) AS NUMERIC(18,2)) <> CAST(COALESCE(TotalItVenda,0) AS NUMERIC(18,2)) " &
                         "         OR  " &
@@ -787,7 +787,7 @@ Partial Public Class GerValidacoesProcessoPagamento
                             "                           SELECT TOP 1 Empresa_pv, Obra_pv, Prod_pv, Contrato_pv" &
                             "                              FROM PlanVenProd" &
                             "                              WHERE Empresa_pv = " & adFile.Fields("Empresa_vpv").Value &
-                            "                                AND Obra_pv = '" & adFile.Fields("ObraVen_vpv").Value & "'" &
+                            "                                AND Obra_pv = '" & Replace(CStr(adFile.Fields("ObraVen_vpv").Value), "'", "''") & "'" &
                             "                                AND NumVenda_pv = " & adFile.Fields("Venda_vpv").Value &
                             "                             GROUP BY Empresa_pv, Obra_pv, Prod_pv, Contrato_pv " &
                             "                    ) TabelaPVP " &
@@ -796,7 +796,7 @@ Partial Public Class GerValidacoesProcessoPagamento
                             "                       AND Prod_pv = Prod_ppl " &
                             "                       AND Contrato_pv = Contrato_ppl " &
                             "                 WHERE Empresa_ppl = " & adFile.Fields("Empresa_vpv").Value &
-                            "                    AND Obra_ppl = '" & adFile.Fields("ObraVen_vpv").Value & "'" &
+                            "                    AND Obra_ppl = '" & Replace(CStr(adFile.Fields("ObraVen_vpv").Value), "'", "''") & "'" &
                             "                 GROUP BY Empresa_ppl, Obra_ppl, Controle_ppl "
                         strSql = strSql & ") TabControle " &
                             "        ON Empresa_ppl = Empresa_pv " &
@@ -806,7 +806,7 @@ Partial Public Class GerValidacoesProcessoPagamento
                                 "                     SUM(COALESCE(Qtde_Itv,0)) AS Qtde_Itv, CAST(COALESCE(SUM(Qtde_Itv * PrecoProc_Itv),0) AS NUMERIC(18,2)) AS TotalItVenda" &
                                 "                  FROM ItensVenda" &
                                 "                  WHERE Empresa_itv = " & adFile.Fields("Empresa_vpv").Value &
-                                "                    AND Obra_Itv = '" & adFile.Fields("ObraVen_vpv").Value & "'" &
+                                "                    AND Obra_Itv = '" & Replace(CStr(adFile.Fields("ObraVen_vpv").Value), "'", "''") & "'" &
                                 "                    AND NumVend_Itv = " & adFile.Fields("Venda_vpv").Value &
                                 "                 GROUP BY Empresa_itv, Obra_Itv, NumVend_Itv " &
                                 "     )TabItensVenda " &
@@ -814,7 +814,7 @@ Partial Public Class GerValidacoesProcessoPagamento
                                "        AND Obra_Itv = Obra_pv " &
                                "        AND NumVend_Itv = NumVenda_pv " &
                                "  WHERE Empresa_pv = " & adFile.Fields("Empresa_vpv").Value &
-                               "     AND Obra_pv = '" & adFile.Fields("ObraVen_vpv").Value & "'" &
+                               "     AND Obra_pv = '" & Replace(CStr(adFile.Fields("ObraVen_vpv").Value), "'", "''") & "'" &
                                "     AND NumVenda_pv = " & adFile.Fields("Venda_vpv").Value &
                                "  GROUP BY Empresa_pv, Obra_pv, NumVenda_pv, Controle_ppl, TotalItVenda, Qtde_Itv " &
                                "  ) AS TABELA GROUP BY Empresa_pv, Obra_pv, NumVenda_pv, Controle_ppl, TotalItVenda, Qtde_Itv" &
@@ -866,7 +866,7 @@ Partial Public Class GerValidacoesProcessoPagamento
                         "    AND ObraVen_Vpv = Obra_Ven " &
                         "  WHERE  CAST(COALESCE(ValorParc_Proc, 0) AS NUMERIC(18, 2)) <> CAST(COALESCE(ValorTot_Ven, 0) AS NUMERIC(18, 2))    " &
                         "    AND Empresa_ven = " & adFile.Fields("Empresa_vpv").Value & "   " &
-                        "    AND Obra_ven = '" & adFile.Fields("ObraVen_vpv").Value & "'   " &
+                        "    AND Obra_ven = '" & Replace(CStr(adFile.Fields("ObraVen_vpv").Value), "'", "''") & "'   " &
                         "    AND Num_ven = " & adFile.Fields("Venda_vpv").Value
                     adoDadosProc = oFiltro.LoadSqlRecordset(strSql)
                     strMensagem = ""
