@@ -85,7 +85,7 @@ Partial Public Class GerValidacoesProcessoPagamento
                     If CDbl(Dec(Math.Abs(dblSubtotalSI - dblTotalItem))) > 0.01 Then
                         Return "O total do(s) vínculo(s) está diferente do total do item (" & rsItens.Fields("CodInsProc_item").Value & " - " & fesSI.GetColumn("Descr_ins") & ")" & vbNewLine &
                             If((rsItensSI.Fields("G1G2_ins").Value = 1), "Quantidade ", "") & "Total do Item do Processo : " & FormatarQtdeValor(CDbl(dblTotalItem), If((rsItensSI.Fields("G1G2_ins").Value = 1), intQtdeCasaDec, intPrecoCasaDec)) & vbNewLine &
-                            If((rsItensSI.Fields("G1G2_ins").Value = 1), "Quantidade ", "") & "Total de SI's do Item : " & FormatarQtdeValor(CDbl(dblSubtotalSI), If((rsItensSI.Fields("G1G2_ins").Value = 1), rsItensSI.Fields("CasaDecQtde_ProcPar").Value, intQtdeCasaDec)) & vbNewLine &
+                            If((rsItensSI.Fields("G1G2_ins").Value = 1), "Quantidade ", "") & "Total de SI's do Item : " & FormatarQtdeValor(CDbl(dblSubtotalSI), If((rsItensSI.Fields("G1G2_ins").Value = 1), rsItensSI.Fields("CasaDecQtde_ProcPar").Value, intPrecoCasaDec)) & vbNewLine &
                             strDadosProc & "Tente novamente, e caso persista entre em contato com o Suporte!"
                     End If
                 Else
