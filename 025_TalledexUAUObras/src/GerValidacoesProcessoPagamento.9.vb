@@ -338,6 +338,7 @@ Partial Public Class GerValidacoesProcessoPagamento
                 If UAUObras.VerificarValorLimiteObra(codigoEmpresa, codigoObraProc, 1, 0, usuario, 0, 0, True, mensagem) = False Then
 
                     transactionMgr.RollbackTransaction()
+                    resultadoExecucao.Sucesso = False
                     resultadoExecucao.Mensagem = mensagem
                     Return resultadoExecucao
 
