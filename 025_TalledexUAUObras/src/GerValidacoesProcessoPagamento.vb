@@ -285,6 +285,10 @@ Partial Public Class GerValidacoesProcessoPagamento
                                                                               If(processo.DadosProcParam.IsColumnNull("NumCsf_ProcPar"), 0, processo.DadosProcParam.NumCsf_ProcPar),
                                                                               If(processo.Dados_proc.CodMed_Proc = 0, True, False)
                                                                              )
+                Case Else
+                    vResultTemp = New ResultadoExecucao
+                    vResultTemp.Mensagem = "Tipo de item <" & CStr(CInt(vTipoItem)) & "> inválido. Os itens do processo devem ser do tipo <0 - Insumos gerais, 1 - Insumos planejados ou 2 - Composições gerais>."
+                    vResultTemp.Sucesso = False
             End Select
             If Not vResultTemp.Sucesso Then
                 vResultValidacao.AddMensagem(vResultTemp.Mensagem)
