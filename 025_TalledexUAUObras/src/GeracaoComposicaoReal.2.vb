@@ -414,6 +414,7 @@ Function GerarComposicaoRealPorInsumo(empresa As Short, obra As String, produto 
                       .item = item,
                       .servico = servico,
                       .insumo = insumo,
+                      .mes = mes,
                       .EventosAcoesValue = _EventosAcoesValue
                       }
 
