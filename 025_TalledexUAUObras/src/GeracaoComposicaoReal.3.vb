@@ -201,9 +201,11 @@ Partial Public Class GeracaoComposicaoReal
                 ' This is an increment to the coefficient. Example: (900 paid + 100 discount + 0
                 ' linked) × 0.25 = 250. Then 250 / 10 service qty = 25, 25 / price 5 = 5, and 5 ×
                 ' coefficient 1 = 5.
-                quantidadePorLinha = ((item.VLPagar + item.Desconto + totalvinculoPc) * totalInsServico) / qtdeDoServico / Double.Parse(rsInsumoFolha.Fields("Preco_si").Value) * coefCompins
+                If qtdeDoServico <> 0 Then
+                    quantidadePorLinha = ((item.VLPagar + item.Desconto + totalvinculoPc) * totalInsServico) / qtdeDoServico / Double.Parse(rsInsumoFolha.Fields("Preco_si").Value) * coefCompins
 
-                cmdSQL.AdicionarComando(MontarQueryUpdateCompins(rsInsumoFolha.Fields, item, mes, quantidadePorLinha, TpAtlzCompins.IncrementoCoeficiente))
+                    cmdSQL.AdicionarComando(MontarQueryUpdateCompins(rsInsumoFolha.Fields, item, mes, quantidadePorLinha, TpAtlzCompins.IncrementoCoeficiente))
+                End If
 
                 rsInsumoFolha.MoveNext()
             End While
@@ -419,7 +421,7 @@ Partial Public Class GeracaoComposicaoReal
                     If Not _processosComEstoque.Contains(item.NumProcesso) Then
                         precoUnit = Double.Parse(saida.TotUnitSai)
 
-                        valorVincADD = CDec(valorVincADD + totalProcesso + (totalPOrProcessos * (item.VTotal / item.VTotal)))
+                        valorVincADD = CDec(totalProcesso + (totalPOrProcessos * (item.VTotal / item.VTotal)))
 
                         totalVLPagar = CDec(totalVLPagar + (valorVincADD + acrescimo - desconto) * (precoUnit / item.VTotal))
 
@@ -468,8 +470,8 @@ Partial Public Class GeracaoComposicaoReal
                             ' Example: stock 30 + applied 20 over service qty 10 gives a
                             ' coefficient of 5. A total paid of 1000 over the same 50 gives a
                             ' price of 20.
-                            coeficiente = (_qtdeTotalEstoque + _qtdeAplicadaAcumulada) / qtdeServico
-                            precoUnit = _totalAPagar / (_qtdeTotalEstoque + _qtdeAplicadaAcumulada)
+                            coeficiente = (qtdeDevClienteUnid + _qtdeAplicadaAcumulada) / qtdeServico
+                            precoUnit = _totalAPagar / (qtdeDevClienteUnid + _qtdeAplicadaAcumulada)
 
                             cmdSQL.AdicionarComando(MontarQueryUpdateCompins(item, dadosInsumo.Compins.Mes_cins, coeficiente, precoUnit, TpAtlzCompins.AtualizacaoSimples))
 
@@ -477,7 +479,7 @@ Partial Public Class GeracaoComposicaoReal
 
                             ' Runs after the coefficient and price, so this computation does not
                             ' count the stock twice.
-                            _qtdeAplicadaAcumulada += _qtdeTotalEstoque
+                            _qtdeAplicadaAcumulada += qtdeDevClienteUnid
 
                         End If
                     End If
