@@ -117,6 +117,7 @@ Partial Public Class GeracaoComposicaoReal
                             " WHERE Empresa_itsi = " & rstItemProc.Fields("Empresa_Item").Value &
                             "   AND Obra_itsi = '" & TextoLiteralSql(rstItemProc.Fields("ObraProc_Item").Value) & "'" &
                             "   AND NumProc_itsi = " & rstItemProc.Fields("NumProc_Item").Value &
+                            "   AND InsumoProc_itsi = '" & TextoLiteralSql(rstItemProc.Fields("CodInsProc_Item").Value) & "'" &
                             " ORDER BY PLMes_itsi Desc, Qdade_si Desc  "
 
                     rstItemProcSi = cmd.LoadSqlRecordset(dblSqlString)
