@@ -281,9 +281,9 @@ RetornarSQLProcessos(empresa, obra))
                                   WHERE Empresa_acs = {1} 
                                   AND Obra_acs = '{2}' 
                                   AND Mes_acs =  '{3}'
-                                  GROUP BY Prod_acs, Contrato_acs, Serv_acs, Item_acs) acs
+                                  GROUP BY Empresa_acs, Obra_acs, Prod_acs, Contrato_acs, Serv_acs, Item_acs) acs
                       ON Tab.Prod_si = acs.Prod_acs 
-                     AND Tab.Contrato_si = acs.Contrato_ac 
+                     AND Tab.Contrato_si = acs.Contrato_acs 
                      AND Tab.Item_si = acs.Item_acs 
                      AND Tab.Comp_si = acs.Serv_acs
                      AND Tab.PLMes_si =  '{4}'
@@ -296,7 +296,7 @@ RetornarSQLProcessos(empresa, obra))
                      AND pt.Contrato_plt = Tab.Contrato_si
                      AND pt.Item_plt = Tab.Item_si
                      AND pt.Serv_plt = Tab.Comp_si
-                     GROUP BY Comp_si, Contrato_si, Prod_si, Item_si, Preco_si", MontarSQLBaseParaTotalInsumosFolha(empresa, obra, insumo, mes), empresa, TextoLiteralSQL(obra), mes.ToString("MM/dd/yyyy"), mes.ToString("MM/dd/yyyy"), TextoLiteralSQL(obra), empresa)
+                     GROUP BY Comp_si, Contrato_si, Prod_si, Item_si, Preco_si, ProdEq_plt", MontarSQLBaseParaTotalInsumosFolha(empresa, obra, insumo, mes), empresa, TextoLiteralSQL(obra), mes.ToString("MM/dd/yyyy"), mes.ToString("MM/dd/yyyy"), TextoLiteralSQL(obra), empresa)
             Return Sql
         Catch ex As Exception
             Throw
