@@ -263,7 +263,7 @@ Partial Public Class GeracaoComposicaoReal
                               WHERE Empresa_cins = {0} AND Obra_cins = '{1}' AND Prod_cins = {2} AND Contrato_cins = {3} AND Item_cins = '{4}' 
                               AND Comp_cins = '{5}' AND Ins_cins = '{6}' AND Mes_cins = '{7}')
                                 {8}
-                              ELSE
+                              ELSE BEGIN
                               IF NOT EXISTS(SELECT NULL FROM InsumoMes WHERE Empresa_insm = {9} AND Obra_insm = '{10}' AND CodIns_insm = '{11}' AND Mes_insm = '{12}') 
                                   INSERT INTO InsumoMes
                                   SELECT TOP 1 im.Empresa_insm, im.Obra_insm, im.CodIns_insm, '{13}', im.Tpagto_insm,
@@ -275,7 +275,8 @@ Partial Public Class GeracaoComposicaoReal
                               INSERT INTO CompIns
                                (Empresa_cins, Obra_cins, Item_cins, Mes_cins, Comp_cins, Prod_cins, Contrato_cins, Ins_cins, coef_cins, CoefOri_cins, preco_cins, Anexos_Cins, EmpresaI_Cins, PrecoSaldo_Cins, PrecoRealizado_Cins)
                                VALUES
-                               ({17}, '{18}', '{19}', '{20}', '{21}', {22}, {23}, '{24}', {25}, {26}, {27}, NULL, NULL, 0, 0)",
+                               ({17}, '{18}', '{19}', '{20}', '{21}', {22}, {23}, '{24}', {25}, {26}, {27}, NULL, NULL, 0, 0)
+                              END",
                                  empresa,
                                  Replace(obra, "'", "''"),
                                  produto,
