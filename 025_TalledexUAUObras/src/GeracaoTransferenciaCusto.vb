@@ -711,12 +711,13 @@ Public Class GeracaoTransferenciaCusto
                         compInsAdicionar.Tpagto_insm = listaInsumoMesInfoDestino.FirstOrDefault.Tpagto_insm
 
                         ' This copies the InsumoMesDesc rows of the month whose InsumoMes row was
-                        ' taken, marking each copy for insertion.
-                        Dim listaInsumoMesDescInsert = listaInsumoMesDesc.Where(Function(x) x.Empresa_Idesc = infoTransf.Empresa And x.Obra_IDesc.ToUpper = infoTransf.ObraDestino.ToUpper And x.InsumoPl_IDesc.ToUpper = infoTransf.InsumoDestino And x.PlMes_IDesc = listaInsumoMesInfoDestino.First.Mes_insm).ToList
+                        ' taken into the new month, marking each copy for insertion.
+                        Dim listaInsumoMesDescInsert = listaInsumoMesDesc.Where(Function(x) x.Empresa_Idesc = infoTransf.Empresa And x.Obra_IDesc.ToUpper = infoTransf.ObraDestino.ToUpper And x.InsumoPl_IDesc.ToUpper = infoTransf.InsumoDestino.ToUpper And x.PlMes_IDesc = listaInsumoMesInfoDestino.First.Mes_insm).ToList
 
                         For Each insumoMesDesc In listaInsumoMesDescInsert
                             novoDescInsumoMes = utilitario.CopiarObjeto(insumoMesDesc)
 
+                            novoDescInsumoMes.PlMes_IDesc = insumoPlanOrigem.Mes
                             novoDescInsumoMes.Inserir = True
 
                             listaInsumoMesDesc.Add(novoDescInsumoMes)
@@ -941,9 +942,9 @@ Public Class GeracaoTransferenciaCusto
 
             'Atualiza Tabela Plan Total somente na hora de insert/update na tabela PlanServ
             For Each plan In (From x In listaPlanServDestino Where x.Inserir).ToList
-                indexPlanTotal = Me._listaPlanTotalDestino.FindIndex(Function(x) x.Empresa_plt = plan.Empresa_pls And x.Obra_plt.ToUpper = plan.Obra_pls.ToUpper And x.Prod_plt = plan.Prod_pls And x.Item_plt = plan.Item_pls And x.Serv_plt.ToUpper = plan.Serv_pls.ToUpper)
+                indexPlanTotal = Me._listaPlanTotalDestino.FindIndex(Function(x) x.Empresa_plt = plan.Empresa_pls And x.Obra_plt.ToUpper = plan.Obra_pls.ToUpper And x.Prod_plt = plan.Prod_pls And x.Contrato_plt = plan.Contrato_pls And x.Item_plt = plan.Item_pls And x.Serv_plt.ToUpper = plan.Serv_pls.ToUpper)
 
-                If plan.Inserir = True Then
+                If plan.Inserir = True AndAlso indexPlanTotal <> -1 Then
                     Me._listaPlanTotalDestino(indexPlanTotal).AtualizarPeriodo = True
                 End If
             Next
