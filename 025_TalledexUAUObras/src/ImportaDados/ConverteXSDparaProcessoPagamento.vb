@@ -45,7 +45,7 @@ Public Class ConverteXSDparaProcessoPagamento
                          .Obra_Proc = tcdadosProcessoIntegracao.ObraProc
                          .CodForn_Proc = tcdadosProcessoIntegracao.CodFornProc
                          If (tcdadosProcessoIntegracao.EmpFaturaProcSpecified) Then
-                             .EmpFatura_Proc = tcdadosProcessoIntegracao.EmpPagaProc
+                             .EmpFatura_Proc = tcdadosProcessoIntegracao.EmpFaturaProc
                          Else
                              .SetColumnNull(IntDadosprocesso.ColumnNames.EmpFatura_Proc)
                          End If
