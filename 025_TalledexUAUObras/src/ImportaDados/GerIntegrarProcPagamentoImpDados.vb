@@ -173,6 +173,7 @@ Public Class GerIntegrarProcPagamentoImpDados
             Return log
         Catch ex As Exception
             If Not gerenciaTransacaoExternamente Then trans.RollbackTransaction()
+            log.sucesso = False
             log.mensagem = ex.Message
             Return log
         End Try
@@ -290,6 +291,7 @@ Public Class GerIntegrarProcPagamentoImpDados
             Return logErro
         Catch ex As Exception
             logErro.mensagem = ex.Message
+            logErro.sucesso = False
             Return logErro
         End Try
     End Function
@@ -335,6 +337,7 @@ Public Class GerIntegrarProcPagamentoImpDados
             Return logErro
         Catch ex As Exception
             logErro.mensagem = ex.Message
+            logErro.sucesso = False
             Return logErro
         End Try
     End Function
