@@ -190,7 +190,7 @@ Partial Public Class ImportacaoListaPrecoReferencia
                     Else
                         ' This relies on lista still being filtered to the row's NumeroLista by
                         ' the check above.
-                        codigoListaUAU = Trim(lista.Fields("CodigoListaUAU").Value & "")
+                        codigoListaUAU = If(lista.EOF OrElse lista.BOF, "", Trim(lista.Fields("CodigoListaUAU").Value & ""))
                         'Verificar se o item já existe cadastrado na tabela 'ItensLista'.
                         'Se a lista já é existente e o status for '1 - Em Análise'. Não pode haver inclusão/alteração de itens.
                         If lista.Filter <> "0" AndAlso lista.RecordCount > 0 AndAlso codigoListaUAU <> String.Empty AndAlso
@@ -286,7 +286,7 @@ Partial Public Class ImportacaoListaPrecoReferencia
                     lista.Filter = ""
                 End If
 
-                If Trim(fornecedor) <> "" Then
+                If Trim(fornecedor) <> "" AndAlso IsNumeric(fornecedor) Then
                     ' ADO AbsolutePosition is 1-based, so subtracting 1 gives the zero-based index
                     ' of the same record in dsLista.
                     ValidarCamposImpostosItem(dsLista, itensForn.AbsolutePosition - 1, sValErros, tab, ufEmpresaPadraoListaPreco, CInt(fornecedor))
