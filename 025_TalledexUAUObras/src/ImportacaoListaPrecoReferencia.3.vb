@@ -44,7 +44,7 @@ Partial Public Class ImportacaoListaPrecoReferencia
                     ' price is handled below.
                     If itensListaPrecoRefer.ConsultarItensListaPrecoReferenciaPorChave(fornInfo.CodIns_ilprf, codLista).DefaultView.RecordCount = 0 Then
 
-                        Dim quantItemNovo As Integer = 0
+                        Dim quantItemNovo As Double = 0
 
                         ' The filter is applied only when the recordset has rows. The quantity
                         ' comes from the first row matching this import list and supplier, and is
@@ -54,6 +54,7 @@ Partial Public Class ImportacaoListaPrecoReferencia
                             If itensForn.RecordCount > 0 Then
                                 quantItemNovo = MetodosGerais.Dbl(itensForn.Fields("Quantidade").Value & "")
                             End If
+                            itensForn.Filter = ""
                         End If
 
                         Dim unidadeItem As String = insumos.ConsultarInsumosGeralUnidadePadraoPorChaves(fornInfo.CodIns_ilprf).Unid_ins
