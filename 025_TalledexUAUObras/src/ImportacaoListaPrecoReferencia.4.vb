@@ -22,7 +22,7 @@ Partial Public Class ImportacaoListaPrecoReferencia
                 Dim fornecedor As New ListaPrecoReferFornInfo With {
                     .UsrAlt_lprf = usuario,
                     .Status_lprf = Trim(row("Status")),
-                    .DataAlt_lprf = Format(Now, "dd/MM/yyyy hh:mm:ss"),
+                    .DataAlt_lprf = Format(Now, "dd/MM/yyyy HH:mm:ss"),
                     .Email_lprf = If(IsDBNull(row("Email")), "", Trim(row("Email"))),
                     .Contato_lprf = If(IsDBNull(row("Contato")), "", MetodosGerais.TrocarCaracteresEspeciais(Trim(row("Contato")))),
                     .FoneContato_lprf = If(IsDBNull(row("FoneContato")), "", MetodosGerais.TrocarCaracteresEspeciais(Trim(row("FoneContato")))),
@@ -36,7 +36,7 @@ Partial Public Class ImportacaoListaPrecoReferencia
                 End If
 
                 If Not IsDBNull(row("FoneContato")) AndAlso Trim(row("FoneContato")) <> "" Then
-                    fornecedor.FoneContato_lprf = Trim(row("FoneContato"))
+                    fornecedor.FoneContato_lprf = MetodosGerais.TrocarCaracteresEspeciais(Trim(row("FoneContato")))
                 End If
 
                 If Not IsDBNull(row("DataFinal")) AndAlso Trim(row("DataFinal")) <> "" Then
@@ -80,7 +80,7 @@ Partial Public Class ImportacaoListaPrecoReferencia
             Return (From row In MetodosGerais.ConverterRecordSetToDataSet(itens).Tables(0).AsEnumerable()
                     Select New ItensListaPrecoReferenciaInfo With {.CodIns_ilpr = Trim(row("Item")),
                                                                    .UsrAlt_ilpr = usuario,
-                                                                   .Data_ilp = Format(Now, "dd/MM/yyyy hh:mm:ss"),
+                                                                   .Data_ilp = Format(Now, "dd/MM/yyyy HH:mm:ss"),
                                                                    .Observacao_ilpr = If(IsDBNull(row("Observacao")), "", MetodosGerais.TrocarCaracteresEspeciais(Trim(row("Observacao"))))}).ToList()
         Catch ex As Exception
             Throw
@@ -103,7 +103,7 @@ Partial Public Class ImportacaoListaPrecoReferencia
                 Dim itensLPRF As New ItensListaPrecoReferFornInfo With {.CodForn_ilprf = Trim(row("Fornecedor")),
                                                                         .CodIns_ilprf = Trim(row("Item")),
                                                                         .UsrAlt_ilprf = usuario,
-                                                                        .Data_ilprf = Format(Now, "dd/MM/yyyy hh:mm:ss"),
+                                                                        .Data_ilprf = Format(Now, "dd/MM/yyyy HH:mm:ss"),
                                                                         .Observacao_ilprf = If(IsDBNull(row("Observacao")), Nothing, MetodosGerais.TrocarCaracteresEspeciais(Trim(row("Observacao")))),
                                                                         .NumLista_ilprf = Trim(row("NumeroLista")),
                                                                         .DataCot_ilprf = Now,
