@@ -58,9 +58,9 @@ Partial Public Class ImportacaoListaPrecoReferencia
             ' recordset are not disturbed.
             Dim filtro As Recordset = fornecedores.Clone(LockTypeEnum.adLockUnspecified)
 
-            ' Only the else branch reads fields, so a sheet with more than one row gets this
-            ' single error and no field checks.
-            If fornecedores.RecordCount > 1 Then
+            ' Only the else branch reads fields, so a sheet with no rows or more than one row gets
+            ' this single error and no field checks.
+            If fornecedores.RecordCount <> 1 Then
                 erros.AppendLine(String.Format("{0}Deve haver apenas um fornecedor por arquivo e não deve estar duplicado. Verifique.", motivo))
                 mensagem.Append(erros)
                 mensagem.AppendLine(" ")
