@@ -337,6 +337,7 @@ Partial Public Class ImportacaoListaPrecoReferencia
             Dim camposMapeados As New Dictionary(Of String, String) From {
                 {"NumLista_ilprf", "CodigoListaUAU"},
                 {"CodForn_ilprf", "CodigoFornecedor"},
+                {"QtdeMinima_ilprf", "QtdeMinima"},
                 {"Multiplo_ilprf", "Multiplo"},
                 {"Observacao_ilprf", "Observacao"},
                 {"Especi_ins", "Especificacao"},
