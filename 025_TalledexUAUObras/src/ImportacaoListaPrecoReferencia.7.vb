@@ -124,8 +124,8 @@ Partial Public Class ImportacaoListaPrecoReferencia
 
                     ' The supplier address is looked up only when a differential rate or amount is
                     ' filled in, so items without one cost no database call.
-                    If (tabela.Columns.Contains("PorcDifICMS") OrElse tabela.Columns.Contains("ValorDifICMS")) AndAlso
-                        (Trim(CStr(.Item("PorcDifICMS") & "")) <> "" OrElse Trim(CStr(.Item("ValorDifICMS") & "")) <> "") Then
+                    If (tabela.Columns.Contains("PorcDifICMS") AndAlso Trim(CStr(.Item("PorcDifICMS") & "")) <> "") OrElse
+                        (tabela.Columns.Contains("ValorDifICMS") AndAlso Trim(CStr(.Item("ValorDifICMS") & "")) <> "") Then
 
                         objPessoaEndereco = objPessoa.ConsultarEnderecoPessoasPorChave(fornecedor, 0)
 
