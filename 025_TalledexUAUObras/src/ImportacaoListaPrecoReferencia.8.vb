@@ -169,7 +169,7 @@ Partial Public Class ImportacaoListaPrecoReferencia
                 dataValidade = lista.Fields("DataValidade").Value() & ""
                 If Not CampoValido(dataValidade, Comp.Enumeradores.TipoDoCampo.Data, 0, False, False, "") Then
                     erros.AppendLine($"{identacao}O campo 'dataValidade' deve estar preenchido e no padrão correto. Deve estar no formato dd/mm/aaaa e não deve ser inferior a data atual.")
-                ElseIf CDate(dataValidade) < Now Then
+                ElseIf CDate(dataValidade) < Today Then
                     erros.AppendLine($"{identacao}O valor '{dataValidade}' do campo 'dataValidade' não deve ser inferior a data atual.")
                 End If
 
