@@ -33,6 +33,7 @@ Partial Public Class ImportacaoListaPrecoReferencia
         Dim recFornAux As UAUADODB.Recordset
         Dim isDtEntregaIniValida As Boolean = True
         Dim isFornValido As Boolean = True
+        Dim isNumeroListaValido As Boolean = False
         Dim resultado As ResultadoExecucao
 
         Try
@@ -75,6 +76,7 @@ Partial Public Class ImportacaoListaPrecoReferencia
                 ' the next.
                 isFornValido = True
                 isDtEntregaIniValida = True
+                isNumeroListaValido = False
 
                 '+ NumeroLista
                 linha = Trim(fornecedores.Fields("NumeroLista").Value & "")
@@ -85,6 +87,7 @@ Partial Public Class ImportacaoListaPrecoReferencia
                     sbErrosGeral.AppendLine(String.Format("{0}O campo 'NumeroLista' não deve conter espaços e/ou caracteres especiais (*, %, ', ª).", caracterIdentacao))
                     isFornValido = False
                 Else
+                    isNumeroListaValido = True
                     lista.Filter = String.Format("NumeroLista = {0}", linha)
                     If lista.RecordCount = 0 Then
                         sbErrosGeral.AppendLine(String.Format("{0}O valor '{1}' do campo 'NumeroLista' não existe na tabela 'Lista'. Verifique.", caracterIdentacao, linha))
@@ -101,11 +104,11 @@ Partial Public Class ImportacaoListaPrecoReferencia
                     sbErrosGeral.AppendLine(String.Format("{0}O campo 'Fornecedor' não deve conter espaços e/ou caracteres especiais (*, %, ', ª).", caracterIdentacao))
                 ElseIf geraPessoa.ConsultarPessoasPorChave(CInt(linha)).RowCount = 0 Then
                     sbErrosGeral.AppendLine(String.Format("{0}O valor '{1}' do campo 'Fornecedor' não está cadastrado no sistema. Verifique.", caracterIdentacao, linha))
-                Else
+                ElseIf isNumeroListaValido Then
                     fornecedor = linha
                     With recFornAux
                         .Filter = String.Format("Fornecedor = {0} AND NumeroLista = {1}", fornecedor, codigo)
-                        ' Duplicates are checked even when NumeroLista failed above. The
+                        ' Duplicates are checked even when NumeroLista is not in the Lista sheet. The
                         ' distribution check below runs only when isFornValido is still True.
                         If .RecordCount > 1 Then
                             sbDescErro = String.Format("    O valor '{0}' do campo 'Fornecedor' não deve estar repetido.", fornecedor)
@@ -153,7 +156,7 @@ Partial Public Class ImportacaoListaPrecoReferencia
 
                 '+ Contato
                 linha = Trim(fornecedores.Fields("Contato").Value & "")
-                If Not CampoValido(linha, TipoDoCampo.Texto, 1000, True, True, "") Then
+                If Not CampoValido(linha, TipoDoCampo.Texto, 100, True, True, "") Then
                     sbErrosGeral.AppendLine(String.Format("{0}O campo 'Contato' deve estar preenchido no padrão correto. Deve ter no máximo 100 caracteres", caracterIdentacao))
                 End If
 
