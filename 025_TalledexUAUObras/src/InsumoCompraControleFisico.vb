@@ -389,7 +389,7 @@ Public Class InsumoCompraControleFisico
             If listaInsumosCompra.Count > 0 Then
                 ' With both types present for one code, Max returns 1, so financial control wins.
                 ' An empty list gives 0.
-                tipoControle = (From list In listaInsumosCompra Where list.CodInsumoCompra.ToUpper = insumo.ToUpper Select list).Max(Function(x) x.TipoControle)
+                tipoControle = (From list In listaInsumosCompra Where list.CodInsumoCompra.ToUpper = insumo.ToUpper Select list.TipoControle).DefaultIfEmpty().Max()
             End If
             Return tipoControle
         Catch ex As Exception
@@ -414,20 +414,20 @@ Public Class InsumoCompraControleFisico
                                            qtdeVinculadaInsumoItemAbc As Double, percConsumoInsumoItemAbc As Double, justificativa As String)
         Dim objConsumoInsumoControlado As New ConsumoInsumoControlado
         Try
-            objConsumoInsumoControlado.NumIcf = 0
-            objConsumoInsumoControlado.CodInsumoIcf = ""
-            objConsumoInsumoControlado.UnidadeInsIcf = ""
+            objConsumoInsumoControlado.NumIcf = numControleFisico
+            objConsumoInsumoControlado.CodInsumoIcf = codInsumoControleFisico
+            objConsumoInsumoControlado.UnidadeInsIcf = unidadeControleFisico
             objConsumoInsumoControlado.UnidInsumoCompOrig = ""
-            objConsumoInsumoControlado.QtdeTotInsCompraRealizadaIcf = 0
-            objConsumoInsumoControlado.QtdeTotInsEmPedidoIcf = 0
-            objConsumoInsumoControlado.NumAbc = 0
-            objConsumoInsumoControlado.NumIabc = 0
-            objConsumoInsumoControlado.CodInsumoIabc = ""
-            objConsumoInsumoControlado.UnidadeInsIabc = ""
-            objConsumoInsumoControlado.QtdeTotInsCompraRealizadaIcfUnIabc = 0
-            objConsumoInsumoControlado.QtdeTotInsEmPedidoIcfUnIabc = 0
-            objConsumoInsumoControlado.QtdeVinculadaIabc = 0
-            objConsumoInsumoControlado.PercConsumoIabc = 0
+            objConsumoInsumoControlado.QtdeTotInsCompraRealizadaIcf = qtdeRealizadaInsumoCompra
+            objConsumoInsumoControlado.QtdeTotInsEmPedidoIcf = qtdeEmPedidoInsumoCompra
+            objConsumoInsumoControlado.NumAbc = numAbc
+            objConsumoInsumoControlado.NumIabc = numItemAbc
+            objConsumoInsumoControlado.CodInsumoIabc = codInsumoItemAbc
+            objConsumoInsumoControlado.UnidadeInsIabc = unidadeInsumoItemAbc
+            objConsumoInsumoControlado.QtdeTotInsCompraRealizadaIcfUnIabc = qtdeRealizadaInsumoItemAbc
+            objConsumoInsumoControlado.QtdeTotInsEmPedidoIcfUnIabc = qtdeEmPedidoInsumoItemAbc
+            objConsumoInsumoControlado.QtdeVinculadaIabc = qtdeVinculadaInsumoItemAbc
+            objConsumoInsumoControlado.PercConsumoIabc = percConsumoInsumoItemAbc
             objConsumoInsumoControlado.justificativaControleFisico = justificativa
             listaConsumoInsumo.Add(objConsumoInsumoControlado)
         Catch ex As Exception
@@ -745,6 +745,7 @@ Public Class InsumoCompraControleFisico
                             ' overrun in the ABC unit.
                             If gerou = False Then
                                 qtdeSolicitadaSaldoIabc = Comp.MetodosGerais.Dec(listaInsumoCompra(0).QtdeExtrapoladoUnIabc)
+                                idMsgErroUnidades &= msgErroUnidades & vbCrLf
                             End If
                             listaInsumoCompra(0).QtdeExtrapoladoUnCompra = qtdeSolicitadaSaldoIabc
                         Else
@@ -768,11 +769,11 @@ Public Class InsumoCompraControleFisico
                         End If
                     End If
                 Next
-                ' gerou holds the outcome of the most recent conversion, and its message is added
-                ' to the recalculation result.
-                If Not gerou Then
+                ' idMsgErroUnidades gathers the messages of every failed conversion, and they are
+                ' added to the recalculation result.
+                If idMsgErroUnidades <> String.Empty Then
                     consumoInsumosControlado.ConsumoRecalculado.Sucesso = False
-                    consumoInsumosControlado.ConsumoRecalculado.AddMensagem(msgErroUnidades)
+                    consumoInsumosControlado.ConsumoRecalculado.AddMensagem(idMsgErroUnidades)
                 End If
             End If
             Return consumoInsumosControlado.ConsumosInsumosCompra
@@ -878,6 +879,7 @@ Public Class InsumoCompraControleFisico
         Dim objGerAprovacao As New Comp.GerAprovacao
         Dim numJustif As Integer
         Dim strJustificativa As String
+        Dim resultadoItem As Comp.ResultadoExecucao
 
 
         Try
@@ -922,15 +924,23 @@ Public Class InsumoCompraControleFisico
                     End If
                 End If
 
-                ' resultadoExec is reassigned by each save, so the value returned after the loop
-                ' reflects the last save made.
-                resultadoExec = objControleFisicoOrcamento.alterarItemControelFisico(objItensControleFisicoOrcamento)
+                ' Each save is checked, and any failure is kept in the value returned after the
+                ' loop.
+                resultadoItem = objControleFisicoOrcamento.alterarItemControelFisico(objItensControleFisicoOrcamento)
+                If Not resultadoItem.Sucesso Then
+                    resultadoExec.Sucesso = False
+                    resultadoExec.AddMensagem(resultadoItem.Mensagem)
+                End If
 
                 If itemVinc.NumIabc > 0 Then
                     objItensCurvaABC = objGerCurvaABC.ConsultarItensCurvaAbcPorChave(itemVinc.NumIabc).GetInfoData
                     ' The linked quantity is replaced by the recalculated total, not added to.
                     objItensCurvaABC.QuantidadeVinculada_iabc = itemVinc.QtdeVinculadaIabc
-                    resultadoExec = objGerCurvaABC.AlterarItensCurvaAbc(objItensCurvaABC)
+                    resultadoItem = objGerCurvaABC.AlterarItensCurvaAbc(objItensCurvaABC)
+                    If Not resultadoItem.Sucesso Then
+                        resultadoExec.Sucesso = False
+                        resultadoExec.AddMensagem(resultadoItem.Mensagem)
+                    End If
                 End If
             Next
             Return resultadoExec
@@ -1275,8 +1285,8 @@ Public Class InsumoCompraControleFisico
             ' The SQL cuts each description to 50 characters plus "..." when longer. The column
             ' width of 55 leaves room for it.
             rs = objSqlClientEntity.LoadSqlRecordset(
-                $"SELECT SUBSTRING(i.CodIns_icfo + ' - ' + INS1.Descr_ins, 0, 50) + CASE WHEN LEN(i.CodIns_icfo + ' - ' + INS1.Descr_ins) >50 THEN '...' ELSE '' END Descr_ins,
-                                              SUBSTRING(abc.CodigoInsumo_iabc + ' - ' + INS2.Descr_ins, 0, 50) + CASE WHEN LEN(abc.CodigoInsumo_iabc + ' - ' + INS2.Descr_ins) >50 THEN '...' ELSE '' END Descr_ins2,
+                $"SELECT SUBSTRING(i.CodIns_icfo + ' - ' + INS1.Descr_ins, 1, 50) + CASE WHEN LEN(i.CodIns_icfo + ' - ' + INS1.Descr_ins) >50 THEN '...' ELSE '' END Descr_ins,
+                                              SUBSTRING(abc.CodigoInsumo_iabc + ' - ' + INS2.Descr_ins, 1, 50) + CASE WHEN LEN(abc.CodigoInsumo_iabc + ' - ' + INS2.Descr_ins) >50 THEN '...' ELSE '' END Descr_ins2,
                                               i.Num_icfo
                                        FROM ItensControleFisicoOrcamento i
                                        INNER JOIN ItensCurvaABC abc ON abc.Num_iabc = i.NumIabc_icfo
