@@ -54,13 +54,13 @@ Partial Public Class MedicaoContrato
 												ON Medicoes.Empresa_med = ItemMed.Empresa_Item
 													AND Medicoes.Cod_med =  ItemMed.CodMed_Item
 													AND Medicoes.Contrato_med = ItemMed.Contrato_Item
-											LEFT JOIN DescMedicao Aux
-												ON Aux.Empresa_DescM = ItemMed.Empresa_Item
-													AND Aux.CodMed_DescM = ItemMed.CodMed_Item
-													AND Aux.Contrato_DescM = ItemMed.Contrato_Item
-													AND Aux.Tipo_DescM = 0 
-													AND Aux.CalcDesc_DescM = 1
-													AND Item_descM IS NULL
+											OUTER APPLY (SELECT SUM(DescMedicao.Valor_DescM) AS Valor_DescM FROM DescMedicao
+												WHERE DescMedicao.Empresa_DescM = ItemMed.Empresa_Item
+													AND DescMedicao.CodMed_DescM = ItemMed.CodMed_Item
+													AND DescMedicao.Contrato_DescM = ItemMed.Contrato_Item
+													AND DescMedicao.Tipo_DescM = 0 
+													AND DescMedicao.CalcDesc_DescM = 1
+													AND Item_descM IS NULL) Aux
                                             WHERE ItemMed.Empresa_Item = ItensMedicao.Empresa_Item
                                               AND ItemMed.Contrato_Item = ItensMedicao.Contrato_Item
                                               AND ItemMed.CodMed_Item = ItensMedicao.CodMed_Item
@@ -123,7 +123,7 @@ Partial Public Class MedicaoContrato
 											                     FROM TabIBSEstadual
 												                     WHERE DataInicio_tibse <= CAST(DATEADD(MONTH, DATEDIFF(MONTH, 0, GETDATE()), 0) AS DATE)
 													                     AND DescUF_tibse = TabCidades.UF
-											                     ORDER BY DataInicio_tibse ASC
+											                     ORDER BY DataInicio_tibse DESC
 										                     ) AS IBSMun
 									                     UNION ALL
 									                     SELECT DataInicio,Aliquota,TipoImposto
@@ -131,7 +131,7 @@ Partial Public Class MedicaoContrato
 												                     FROM TabIBSMunicipal
 													                     WHERE DataInicio_tibsm <= CAST(DATEADD(MONTH, DATEDIFF(MONTH, 0, GETDATE()), 0) AS DATE)
 														                     AND NumCid_tibsm = TabCidades.NumCidade
-												                     ORDER BY DataInicio_tibsm ASC
+												                     ORDER BY DataInicio_tibsm DESC
 											                      ) AS IBSMun
 								                     ) AS TabImposto
 								                     OUTER APPLY (SELECT CodigoServicoFiscal.PorcentReducaoCBS_csf,CodigoServicoFiscal.PorcentReducaoIBS_csf
