@@ -161,6 +161,8 @@ Partial Public Class MedicaoContrato
             Return ret
         Catch ex As Exception
             Throw
+        Finally
+            objContrato.Dispose()
         End Try
     End Function
     Public Function InserirItensMedicao(Info As ItensMedicaoInfo) As Boolean
