@@ -207,7 +207,7 @@ Partial Public Class MedicaoContrato
         Dim listaMedicoes As New Medicoes
 
         Try
-            strSQL = String.Format("SELECT SUM(SaldoItem) As SaldoItem
+            strSQL = String.Format("SELECT ISNULL(SUM(SaldoItem),0) As SaldoItem
                            FROM(  SELECT Serv_itens, (ISNULL(Qtde_itens, 0) - ISNULL(SUM(Qtde_item), 0)) * Preco_itens As SaldoItem
                                     FROM ItensContrato
                                     LEFT JOIN ItensMedicao
