@@ -69,7 +69,7 @@ Partial Public Class MedicaoContrato
                 Return ValMedido
             End If
 
-            If Trim(itemCont) = "" Then
+            If itemCont <= 0 Then
                 If Not consideraParametro Then
                     Sql = "SELECT CAST(ISNULL(SUM(Valor_Acd),0) AS NUMERIC(18,2)) AS Acrescimos " &
                          " From AcresDescMedicao" & " " &
