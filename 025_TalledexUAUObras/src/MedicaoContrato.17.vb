@@ -214,9 +214,9 @@ Partial Public Class MedicaoContrato
     ''' commas and no spaces, so " 3, 'A1' " gives 3,'A1'.
     ''' </summary>
     Private Shared Function FormatarListaItensMedicao(ByVal itensMedicao As String) As String
-        ' A null list becomes an empty string and a blank string is returned as it is, both
-        ' without any element check.
-        If String.IsNullOrWhiteSpace(itensMedicao) Then Return If(itensMedicao, String.Empty)
+        ' A null or blank list becomes NULL, which matches no item in the IN clause, without any
+        ' element check.
+        If String.IsNullOrWhiteSpace(itensMedicao) Then Return "NULL"
         Dim valores As New List(Of String)
         ' Splitting happens at every comma, with no regard for quotes. A quoted value that
         ' contains a comma breaks into halves that lack a quote on one side, and the whole list is
