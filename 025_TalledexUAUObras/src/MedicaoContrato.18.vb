@@ -233,6 +233,9 @@ Partial Public Class MedicaoContrato
         Catch ex As Exception
             Throw
         Finally
+            If RS IsNot Nothing AndAlso RS.State <> 0 Then
+                RS.Close()
+            End If
             ' This drop runs on success, on the early exit and on failure, so the cloned table
             ' never outlives the call. The OBJECT_ID check keeps the drop from raising if the
             ' table is already gone.
