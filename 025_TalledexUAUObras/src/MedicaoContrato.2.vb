@@ -221,6 +221,7 @@ Partial Public Class MedicaoContrato
                     ' Marking the measurement as calculated makes the next run take the
                     ' shortcut at 107.
                     If (_flagMedAprovada Or medicao.Status_med = 1) Then
+                        medicoesInfo.Acres_med = Me._totalAcrescimo
                         medicoesInfo.CalcAprov_med = True
                     End If
 
@@ -240,7 +241,7 @@ Partial Public Class MedicaoContrato
                 medicoesInfo.Desc_med = Me._totalDesconto
                 medicoesInfo.DescVinc_med = Me._totalDescontoVinculado
                 Me._totalDescontoNormal = retornarValDescMedicao(medicao.Empresa_med, medicao.Contrato_med, medicao.Cod_med)(1)
-                ' The surcharge is written only while the measurement is not marked
+                ' Here the surcharge is written only while the measurement is not marked
                 ' calculated, or when its values come from the measured data of status 2.
                 If Not medicoesInfo.CalcAprov_med Or medicao.Status_med = 2 Then
                     medicoesInfo.Acres_med = Me._totalAcrescimo
