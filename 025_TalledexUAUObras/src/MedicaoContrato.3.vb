@@ -191,7 +191,7 @@ Partial Public Class MedicaoContrato
             tm.Contrato,
             tm.Medicao,
             CAST(CAST(tm.Empresa AS VARCHAR(10)) + '|' + CAST(tm.Contrato AS VARCHAR(10)) + '|' + CAST(tm.Medicao AS VARCHAR(10)) AS VARCHAR(50)) AS ChaveMedicao,
-            ISNULL(CAST(SUM(vam.Valor_AdMed) AS NUMERIC(18, 2)), 0) AS VincAdMed
+            ISNULL(CAST(SUM(CASE WHEN ac.Num_AdCont IS NOT NULL THEN vam.Valor_AdMed ELSE 0 END) AS NUMERIC(18, 2)), 0) AS VincAdMed
         FROM TempMedicoes tm
         LEFT JOIN {_vincAdiantMedicao} vam 
             ON vam.Empresa_AdMed = tm.Empresa
