@@ -59,11 +59,11 @@ Partial Public Class MedicaoContrato
                     Dim totalAcrescimo As Double
 
                     For Each iten As ItemContrato In itens
-                        ' A null DataReajuste_med is replaced by Date.MinValue, so the null field
+                        ' A null DataReajuste_med is replaced by an empty string, so the null field
                         ' itself is never read.
                         totalAcrescimo = RetornarValorAcrescimoContrato(iten, empresa, contrato, contratoInfo.Obra_cont,
                                                                         If(CType(contratoMedicao, Info).IsColumnNull("DataReajuste_med"),
-                                                                           Date.MinValue, contratoMedicao.DataReajuste_med))
+                                                                           String.Empty, CStr(contratoMedicao.DataReajuste_med)))
 
                         ' This adds to the instance field, which this method does not reset, so
                         ' the returned total includes whatever the field held before the call.
@@ -471,7 +471,7 @@ Partial Public Class MedicaoContrato
             ' Unless semDescMed is set, DescMedicao discounts of any type other than 2 are taken
             ' in too. The outer ISNULL turns an empty result into 0.
             If (Not semDescMed) Then
-                strSQL &= String.Format("UNION 
+                strSQL &= String.Format("UNION ALL 
                          SELECT SUM(Valor_DescM) as DescMed 
                            FROM DescMedicao 
                           WHERE Empresa_DescM =  {0}
