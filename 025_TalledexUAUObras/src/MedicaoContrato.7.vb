@@ -35,8 +35,8 @@ Partial Class MedicaoContrato
 
 
         If blnVerificarMedidos = True Then
-            vsSql = "SELECT SUM(Valor_Med) as Medido, SUM(Valor_AdMed) as Valor " & _
-                         "FROM Medicoes LEFT JOIN VincAdiantMedicao ON Empresa_AdMed = Empresa_Med AND Contrato_AdMed = Contrato_Med AND CodMed_AdMed = Cod_Med " & _
+            vsSql = "SELECT SUM(Valor_Med) as Medido, SUM(vam.Valor_AdMed) as Valor " & _
+                         "FROM Medicoes OUTER APPLY (SELECT SUM(Valor_AdMed) Valor_AdMed FROM VincAdiantMedicao WHERE Empresa_AdMed = Empresa_Med AND Contrato_AdMed = Contrato_Med AND CodMed_AdMed = Cod_Med) vam " & _
                          "WHERE Empresa_Med = " & empresa & " AND Contrato_Med = " & contrato & " AND Status_Med < 2"
             rs = mdcnt.LoadSqlRecordset(vsSql)
             If rs.EOF = False Then
