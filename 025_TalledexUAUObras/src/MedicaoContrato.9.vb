@@ -128,7 +128,7 @@ Partial Public Class MedicaoContrato
 											                        FROM TabIBSEstadual
 												                        WHERE DataInicio_tibse <= CAST(DATEADD(MONTH, DATEDIFF(MONTH, 0, GETDATE()), 0) AS DATE)
 													                        AND DescUF_tibse = TabCidades.UF
-											                        ORDER BY DataInicio_tibse ASC
+											                        ORDER BY DataInicio_tibse DESC
 										                        ) AS IBSMun
 									                        UNION ALL
 									                        SELECT DataInicio,Aliquota,TipoImposto
@@ -136,7 +136,7 @@ Partial Public Class MedicaoContrato
 												                        FROM TabIBSMunicipal
 													                        WHERE DataInicio_tibsm <= CAST(DATEADD(MONTH, DATEDIFF(MONTH, 0, GETDATE()), 0) AS DATE)
 														                        AND NumCid_tibsm = TabCidades.NumCidade
-												                        ORDER BY DataInicio_tibsm ASC
+												                        ORDER BY DataInicio_tibsm DESC
 											                         ) AS IBSMun
 								                        ) AS TabImposto
 								                        OUTER APPLY (SELECT CodigoServicoFiscal.PorcentReducaoCBS_csf,CodigoServicoFiscal.PorcentReducaoIBS_csf
