@@ -433,7 +433,10 @@ Partial Public Class MedicaoContrato
                 Me.AtualizarDescontosMedicao(itens, empresa, contrato, medicao, _itensMedicao, statusMedicao, False)
 
 
-                If _flagMedAprovada Or statusMedicao = 1 Then medInfo.CalcAprov_med = True
+                If _flagMedAprovada Or statusMedicao = 1 Then
+                    medInfo.Acres_med = _totalAcrescimo
+                    medInfo.CalcAprov_med = True
+                End If
 
                 rs.loadDefaultView($"SELECT ISNULL(SUM(Valor_AdMed), 0) as ValorAd FROM {_vincAdiantMedicao} WHERE Empresa_AdMed = {empresa} AND Contrato_AdMed = {contrato} AND CodMed_AdMed = {medicao}")
                 _totalDescontoVinculado = _totalDesconto
