@@ -98,9 +98,9 @@ Namespace MobileIntegration.AplicacaoMaterial.Utilitarios
                      ENUM_TABJOINS.Insumos_Com_ItemPedSI, ENUM_TABJOINS.ItensCotTemp_Com_ItemPedSi, ENUM_TABJOINS.ItensCotServTemp_Com_ItemPedSi,
                      ENUM_TABJOINS.ItensCotaNetTemp_Com_ItemPedSi
                     strSelect = strTipoJoin & "ItemPedSI"
-                Case ENUM_TABJOINS.ItensCotaNetTemp_Com_ItensCotTemp, ENUM_TABJOINS.ItemPedSi_Com_ItensCotaNetTemp
+                Case ENUM_TABJOINS.ItensCotaNetTemp_Com_ItensCotTemp
                     strSelect = strTipoJoin & "ItensCot_temp"
-                Case ENUM_TABJOINS.ItensCotTemp_Com_ItensCotaNetTemp
+                Case ENUM_TABJOINS.ItensCotTemp_Com_ItensCotaNetTemp, ENUM_TABJOINS.ItemPedSi_Com_ItensCotaNetTemp
                     strSelect = strTipoJoin & "ItensCotaNet_Temp"
                 Case ENUM_TABJOINS.AcServico_Com_AcServicoEstrut, ENUM_TABJOINS.EstruturaPlan_Com_AcServicoEstrut, ENUM_TABJOINS.EstruturaPlanTotal_Com_AcServicoEstrut
                     strSelect = strTipoJoin & "AcServicoEstrut"
@@ -179,11 +179,15 @@ Namespace MobileIntegration.AplicacaoMaterial.Utilitarios
                 ' Worked example: " INNER JOIN PlanTotal" with " INNER JOIN " removed and trimmed
                 ' gives "PlanTotal". Values that only have a case in the second Select leave
                 ' strSelect as "" here, so strTabSec is "" and the secondary rename is skipped.
-                strTabSec = Trim(Replace(strSelect, strTipoJoin, ""))                'guardo a tabela correspondente ao alias
+                strTabSec = Trim(Replace(Replace(strSelect, strTipoJoin, ""), "WITH(NOLOCK)", ""))                'guardo a tabela correspondente ao alias
                 ' The alias goes right after the table and before ON. Example: " LEFT JOIN
                 ' PlanTotal AS PT". The ON clause added below still writes PlanTotal.column, and
                 ' that is rewritten to PT.column at the end.
-                strSelect = strSelect & " AS " & strAliasTabSec
+                If strSelect.EndsWith(" WITH(NOLOCK)") Then
+                    strSelect = Replace(strSelect, " WITH(NOLOCK)", " AS " & strAliasTabSec & " WITH(NOLOCK)")
+                Else
+                    strSelect = strSelect & " AS " & strAliasTabSec
+                End If
             End If
 
             ' This Select appends the ON condition. Most cases list both orders of a pair (A_Com_B
@@ -562,12 +566,12 @@ Namespace MobileIntegration.AplicacaoMaterial.Utilitarios
                     'InsumoMesDesc
                     strSelect = strSelect & " ON InsumoMesDesc.Empresa_IDesc = Insumos.Empresa_ins " &
                                             " AND InsumoMesDesc.Obra_IDesc = Insumos.Obra_ins " &
-                                            " AND InsumoMesDesc.InsumoPl_IDesc = Insumos.CodIns_ins "
+                                            " AND InsumoMesDesc.InsumoPl_IDesc = Insumos.Cod_ins "
 
                 Case ENUM_TABJOINS.CompIns_Com_InsumoMesDesc, ENUM_TABJOINS.InsumoMesDesc_Com_CompIns
                     'InsumoMesDesc
-                    strSelect = strSelect & " ON InsumoMesDesc.Empresa_IDesc = CompIns.Empresa_ins " &
-                                            " AND InsumoMesDesc.Obra_IDesc = CompIns.Obra_ins " &
+                    strSelect = strSelect & " ON InsumoMesDesc.Empresa_IDesc = CompIns.Empresa_cins " &
+                                            " AND InsumoMesDesc.Obra_IDesc = CompIns.Obra_cins " &
                                             " AND InsumoMesDesc.InsumoPl_IDesc = CompIns.Ins_cins " &
                                             " AND InsumoMesDesc.PlMes_IDesc = CompIns.Mes_cins"
 
@@ -973,14 +977,16 @@ Namespace MobileIntegration.AplicacaoMaterial.Utilitarios
             ' strTabSec is empty when no secondary alias was given, or when the first Select had
             ' no table for the value. In those cases nothing is renamed to the secondary alias.
             If Trim(strTabSec) <> "" Then
-                ' The rename is a plain, case-sensitive text replace of "Table." with "Alias.".
-                ' Only qualifiers spelled exactly like the table name chosen in the first Select
-                ' are changed. For example, with alias PT on PlanTotal, "PlanTotal.Obra_plt"
+                ' The rename is a case-insensitive text replace of "Table." with "Alias.".
+                ' Qualifiers matching the table name chosen in the first Select in any case are
+                ' changed. For example, with alias PT on PlanTotal, "PlanTotal.Obra_plt"
                 ' becomes "PT.Obra_plt", while " INNER JOIN PlanTotal AS PT" keeps the real name
-                ' because no dot follows it. The match is on any substring, so a longer qualifier
-                ' that ends with the same text and a dot is rewritten too: "Saida." also matches
-                ' inside "SiSaida.".
-                strSelect = Replace(strSelect, strTabSec & ".", strAliasTabSec & ".", , , CompareMethod.Binary)
+                ' because no dot follows it. The name must not be preceded by a letter, digit or
+                ' underscore, so "Saida." does not match inside "SiSaida.".
+                strSelect = System.Text.RegularExpressions.Regex.Replace(strSelect,
+                                "(?<![A-Za-z0-9_])" & System.Text.RegularExpressions.Regex.Escape(strTabSec) & "\.",
+                                strAliasTabSec.Replace("$", "$$") & ".",
+                                System.Text.RegularExpressions.RegexOptions.IgnoreCase)
             End If
 
             'tabela principal
