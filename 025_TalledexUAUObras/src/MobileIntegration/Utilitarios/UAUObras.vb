@@ -370,6 +370,7 @@ Namespace MobileIntegration.Utilitarios
                 objRepItemProSi.loadDefaultView($"SELECT FecharMesAutomatico_obr FROM Obras WITH(NOLOCK) WHERE Empresa_obr = {empresa} AND Cod_obr = '{Replace(obra, "'", "''")}'")
                 If objRepItemProSi.RowCount > 0 Then
                     Dim fechamentoAutomático = objRepItemProSi.GetColumn("FecharMesAutomatico_obr")
+                    Return Not IsDBNull(fechamentoAutomático) AndAlso CBool(fechamentoAutomático)
                 End If
 
                 Return False
@@ -644,8 +645,8 @@ Namespace MobileIntegration.Utilitarios
 
                     If blnAnteciparMes Then
                         strFrom += " INNER JOIN Obras o " _
-                             & " ON  InsumoMes.Empresa_insm = o.Empresa_obr " _
-                             & "    AND InsumoMes.Obra_insm = o.cod_obr"
+                             & " ON  Insumos.Empresa_ins = o.Empresa_obr " _
+                             & "    AND Insumos.Obra_ins = o.cod_obr"
                     End If
                     If blnComInsumoMes Then
                         strFrom += RetornarJOIN(ENUM_TABJOINS.Insumos_Com_InsumoMes, eTipoJoinInsumos, "", "", "")
@@ -707,7 +708,7 @@ Namespace MobileIntegration.Utilitarios
                     If eTipoConsulta = ENUM_TABINSUMOPL.EnumCompIns Then
                         strWhere += " AND Ins_cins in (" & Trim(strInsumo) & ")"
                     Else
-                        strWhere += " AND InsumoPl_IDesc = in (" & Trim(strInsumo) & ")"
+                        strWhere += " AND InsumoPl_IDesc in (" & Trim(strInsumo) & ")"
                     End If
                 Else
                     Select Case eTipoConsulta
