@@ -143,10 +143,10 @@ Public Class ParametrosPlanejamento
         Dim strcondicao As String = ""
         Try
             For Each mes As String In _VetMes
-                ' The month is reformatted as day plus year with the "/" removed, giving a column
-                ' name. For example, a date on day 01 of 2024 yields "Q012024 > 0 OR ".
+                ' The month is reformatted as month plus year with the "/" removed, giving a column
+                ' name. For example, a date in month 01 of 2024 yields "Q012024 > 0 OR ".
                 ' DateTime.Parse uses the current culture.
-                strcondicao += $"Q{DateTime.Parse(mes).ToString("dd/yyyy").Replace("/", "")} > 0 OR "
+                strcondicao += $"Q{DateTime.Parse(mes).ToString("MM/yyyy").Replace("/", "")} > 0 OR "
             Next
             ' Drops the trailing " OR " (4 chars). An empty VetMes makes the length negative and
             ' Substring throws, and an unset VetMes throws in the loop.
