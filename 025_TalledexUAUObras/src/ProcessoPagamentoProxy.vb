@@ -302,7 +302,7 @@ Public Class ProcessoPagamentoProxy
             sucesso = False
         End If
 
-        If dadosOriginais.GeraNotaFiscal AndAlso resultadoDocFiscal Is Nothing AndAlso Not resultadoDocFiscal.Sucesso AndAlso Not mensagemErro.Contains(resultadoDocFiscal.Mensagem.Replace("" & vbLf, vbCrLf).Replace(vbCr & vbCr, "" & vbCr)) Then
+        If dadosOriginais.GeraNotaFiscal AndAlso resultadoDocFiscal IsNot Nothing AndAlso Not resultadoDocFiscal.Sucesso AndAlso Not mensagemErro.Contains(resultadoDocFiscal.Mensagem.Replace("" & vbLf, vbCrLf).Replace(vbCr & vbCr, "" & vbCr)) Then
             sucDocFiscal = False
             logErros = If(logErros = String.Empty, String.Empty, logErros & vbCrLf) & "Falha ao gerar documento fiscal: " & resultadoDocFiscal.Mensagem
         End If
@@ -364,7 +364,7 @@ Public Class ProcessoPagamentoProxy
             Dim ProcSimpl As New ItemProcSimplificado
             Dim numBanco As Integer
             Dim tipoPgto As Integer
-            Dim vrTotal As Integer
+            Dim vrTotal As Double
             For Each proc In dadosOriginais.Itens
                 ProcSimpl = proc
                 vrTotal += ProcSimpl.Preco
