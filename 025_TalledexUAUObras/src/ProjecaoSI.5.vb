@@ -49,8 +49,8 @@ Partial Public Class ProjecaoSI
                     WHERE temp.insumo IS NULL
                     AND ((ps.Empresa_pls IS NOT NULL AND ps.qdade_pls <> temp.quantidadeservico) OR 
 		                    (ps.Empresa_pls IS NULL AND ISNULL(temp.quantidadeservico, 0) <> 0))
-                    AND ps.Empresa_pls = {4}
-                    AND ps.Obra_pls = '{5}'
+                    AND temp.empresa = {4}
+                    AND temp.obra = '{5}'
                     GROUP BY mes ", "#tabtempimportplan", empresa, If(obra, "").Replace("'", "''"), "#tabtempimportplan", empresa, If(obra, "").Replace("'", "''"))
 
             compInsDao.loadDefaultView(sql)
