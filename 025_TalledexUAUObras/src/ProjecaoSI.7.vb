@@ -61,7 +61,7 @@ Partial Public Class ProjecaoSI
                         Mensagem2 = Mensagem2 & " * o número de dias para utilização." & vbNewLine
                     End If
 
-                    If IsDBNull(.Fields.Item("NCompra_insM").Value) Or .Fields.Item("NCompra_insM").Value <= 0 Then
+                    If IsDBNull(.Fields.Item("NCompra_insM").Value) OrElse .Fields.Item("NCompra_insM").Value <= 0 Then
                         Retorno2.Sucesso = False
                         Mensagem2 = Mensagem2 & " * o número de compras." & vbNewLine
                     End If
@@ -88,7 +88,7 @@ Partial Public Class ProjecaoSI
                         Mensagem2 = Mensagem2 & " * os dados da obra recebedora da VP Interna." & vbNewLine
                     End If
 
-                    If IsDBNull(.Fields.Item("NumPgto_InsM").Value) Or .Fields.Item("NumPgto_InsM").Value <= 0 Then
+                    If IsDBNull(.Fields.Item("NumPgto_InsM").Value) OrElse .Fields.Item("NumPgto_InsM").Value <= 0 Then
                         Retorno2.Sucesso = False
                         Mensagem2 = Mensagem2 & " * o número de pagamentos." & vbNewLine
                     End If
@@ -98,7 +98,7 @@ Partial Public Class ProjecaoSI
                         Mensagem2 = Mensagem2 & " * o grupo do insumo." & vbNewLine
                     End If
 
-                    If Not Retorno2.Sucesso Then
+                    If Not String.IsNullOrEmpty(Mensagem2) Then
                         Mensagem = Mensagem & "O Insumo abaixo possui erro de parametrização!" & vbNewLine
                         Mensagem = Mensagem & Mensagem2 & vbNewLine
                         Mensagem = Mensagem & "Empresa" & vbTab & ": " & _empresa & vbNewLine
@@ -131,6 +131,10 @@ Partial Public Class ProjecaoSI
             Return Retorno2
         Catch ex As Exception
             Throw
+        Finally
+            If rst IsNot Nothing AndAlso rst.State <> 0 Then
+                rst.Close()
+            End If
         End Try
     End Function
 
