@@ -92,7 +92,7 @@ Public Class RelatorioMedicao
 
         Public Function indice(ByVal descricao As String) As Integer
             Try
-                Return _Lista.FindIndex(Function(x) x.descricaoDescMed.StartsWith(descricao))
+                Return _Lista.FindIndex(Function(x) x.descricaoDescMed = descricao)
             Catch ex As Exception
                 Throw ex
             End Try
@@ -1164,8 +1164,8 @@ Public Class RelatorioMedicao
     Public Sub CalcularValorReajuste()
         Dim medicao As New Repositorio.Medicoes
         Try
-            _valorReajuste = medicaoContrato.TotalAcrescimo
-            _valorReajusteAcum = _valorReajuste
+            _valorReajuste = 0
+            _valorReajusteAcum = 0
 
             medicao = RetornarMedicoesAnteriores(_empresa, _contrato, _medicao)
             While Not medicao.DefaultView.EOF
@@ -1173,7 +1173,10 @@ Public Class RelatorioMedicao
                 medicaoContrato.CalcularDescontosEAcrescimos(_empresa, _contrato, CType(medicao.GetColumn("Cod_med"), Integer), CType(medicao.GetColumn("Status_med"), Byte), "", False, True, 0)
                 If medicaoContrato.ListaDescontosMedicao.Itens.Count > 0 Then _listaDescontosMedicao.Adicionar(medicaoContrato.ListaDescontosMedicao.Itens)
 
-                If medicao.GetColumn("Cod_med") = _medicao Then _listaTotaisMedAtual.Adicionar("Valor reajuste", medicaoContrato.TotalAcrescimo, 0)
+                If medicao.GetColumn("Cod_med") = _medicao Then
+                    _listaTotaisMedAtual.Adicionar("Valor reajuste", medicaoContrato.TotalAcrescimo, 0)
+                    _valorReajuste = medicaoContrato.TotalAcrescimo
+                End If
                 _valorReajusteAcum += medicaoContrato.TotalAcrescimo
                 medicao.DefaultView.MoveNext()
             End While
@@ -1250,8 +1253,8 @@ Public Class RelatorioMedicao
                                Total_item ValorAtualPeriodo,
                                ISNULL(CAST(ISNULL(outrasMed_Qdade, 0) + Qtde_item AS NUMERIC(18, 2)), 0) QdadeAcumulada,
                                ISNULL(CAST(ISNULL(outrasMed_Valor, 0) + Total_item AS NUMERIC(18, 2)), 0) ValorAcumulada,
-                               CAST(Qtde_itens - (outrasMed_Qdade + Qtde_item) AS NUMERIC(18, 2)) QtdeSaldo,
-                               CAST((Qtde_itens - (outrasMed_Qdade + Qtde_item)) * Preco_itens AS NUMERIC(18, 2)) ValorSaldo     
+                               CAST(Qtde_itens - (ISNULL(outrasMed_Qdade, 0) + Qtde_item) AS NUMERIC(18, 2)) QtdeSaldo,
+                               CAST((Qtde_itens - (ISNULL(outrasMed_Qdade, 0) + Qtde_item)) * Preco_itens AS NUMERIC(18, 2)) ValorSaldo     
                           FROM 
                               (SELECT {If(exibirEstrutura, "0 Tipo_est, '0' Sequencia_est,", "")} Reaj_Itens, ItensContrato.Item_itens, ItensContrato.Descr_itens,Serv_Itens, 
     		                          ItensContrato.Unid_itens, CAST(ItensContrato.Qtde_itens AS NUMERIC(18, {qtdCasaDec})) AS Qtde_itens, CAST(ItensContrato.Preco_itens AS NUMERIC(18, {precoCasaDec})) AS Preco_itens, 
@@ -1379,7 +1382,7 @@ Public Class RelatorioMedicao
     					                        AND acompTotal.Sequencia_aec LIKE Tab1.Sequencia_est + '%'
     						                    AND acompTotal.CodMed_aec    < {codMedicao}) QtdeTotEstruturaAnterior	     			   						 			
     		                    LEFT JOIN (SELECT CodItem_Aec,
-    				                          CASE CodMed_AEC WHEN 2 THEN SUM(Qtde_aec)	ELSE 0 END AS Qtde_aec,
+    				                          CASE CodMed_AEC WHEN {codMedicao} THEN SUM(Qtde_aec)	ELSE 0 END AS Qtde_aec,
     				                          CodMed_aec
     		                                   FROM AcompExecContrato
     					                      WHERE AcompExecContrato.Empresa_aec  = {codEmpresa}
@@ -1444,7 +1447,7 @@ Public Class RelatorioMedicao
             w_VincAdiantMedicao.loadDefaultView(sql)
 
             While Not w_VincAdiantMedicao.DefaultView.EOF
-                _listaTotaisMedAtual.Adicionar(w_VincAdiantMedicao.GetColumn("ChqNome_Proc"), w_VincAdiantMedicao.GetColumn("SubTotal"))
+                _listaTotaisMedAtual.Adicionar(w_VincAdiantMedicao.GetColumn("ChqNome_Proc"), w_VincAdiantMedicao.GetColumn("SubTotal"), enTpTotal.adiantamento)
                 w_VincAdiantMedicao.DefaultView.MoveNext()
             End While
 
@@ -1824,7 +1827,7 @@ Public Class RelatorioMedicao
                         _listaTotaisMedAtual.Adicionar(item.nominal & " (" & item.descricaodesconto & ")", Math.Round(item.totalImposto, 2), enTpTotal.descVinculado)
                     End If
                     'ACUMULADOS
-                    posicao = _listaTotaisMedAcumulada.indice(item.nominal)
+                    posicao = _listaTotaisMedAcumulada.indice(item.nominal & " (" & item.descricaodesconto & ")")
                     If posicao <> -1 Then
                         With _listaTotaisMedAcumulada.itens(posicao)
                             .valorDesc += Math.Round(item.totalImposto, 2)
