@@ -649,6 +649,8 @@ Namespace SiPendente
                         ' balance for the key.
                         If tipoUtilizacaoPlanejamentoObra <> 3 Then
                             listaSIPendente = CarregarListaSIPendente(item.Empresa_si, item.Obra_si, item.Item_si, item.Contrato_si, item.Prod_si, item.Comp_si, item.Ins_si, G1G2, considerarComprometidoPedidos)
+                        Else
+                            listaSIPendente = New List(Of SiPendenteInfo)
                         End If
 
                         ' The contract total is reset only for a new key.
