@@ -117,6 +117,7 @@ Public Class TransferenciaAdiantamento
         Dim vinculosAdiantamentoMedicao As New VincAdiantMedicao
 
         Try
+            resultado.Sucesso = True
             'Verifica bloqueio do parâmetro
             Using gerConfiguracoesUAU As New GerConfiguracoesUAU
                 Dim wPermitirExcedentePorItemMedicao As ConfigGerais = gerConfiguracoesUAU.ConsultarConfigGeraisPorChave("ConfGeral", "WPermitirExcedentePorItemMedicao")
@@ -146,14 +147,19 @@ Public Class TransferenciaAdiantamento
             vinculosAdiantamentoMedicao.loadDefaultView(query)
 
             If vinculosAdiantamentoMedicao.RowCount > 0 Then
-                'Transfere custo de adiantamento para itens do cronograma físico-financeiro da Medicao
-                resultado = TransferirCustoAdiantamentoVinculado(vinculosAdiantamentoMedicao.Empresa_AdMed,
-                                                                 vinculosAdiantamentoMedicao.Contrato_AdMed,
-                                                                 vinculosAdiantamentoMedicao.CodMed_AdMed)
+                For Each medicao As VincAdiantMedicaoInfo In vinculosAdiantamentoMedicao.GetToList(Of VincAdiantMedicaoInfo) _
+                                                                .GroupBy(Function(x) (x.Empresa_AdMed, x.Contrato_AdMed, x.CodMed_AdMed)) _
+                                                                .Select(Function(y) y.First) _
+                                                                .OrderBy(Function(z) z.Contrato_AdMed).ThenBy(Function(z) z.CodMed_AdMed).ToList
+                    'Transfere custo de adiantamento para itens do cronograma físico-financeiro da Medicao
+                    resultado = TransferirCustoAdiantamentoVinculado(medicao.Empresa_AdMed,
+                                                                     medicao.Contrato_AdMed,
+                                                                     medicao.CodMed_AdMed)
 
-                If Not resultado.Sucesso Then
-                    Return resultado
-                End If
+                    If Not resultado.Sucesso Then
+                        Return resultado
+                    End If
+                Next
 
                 Return resultado
             End If
@@ -267,8 +273,6 @@ Public Class TransferenciaAdiantamento
             While Not itensMedicao.DefaultView.EOF
                 saldoExcedente = 0
                 valorParaTransferenciaPorItemDestino = 0
-
-                _listaVinculosGeracaoSI.Clear()
 
                 ' The item's measured total is the budget the links consume in order. Example:
                 ' total 1000 with links of 600 and 700. The first link leaves 400. The second gets
@@ -440,7 +444,7 @@ Public Class TransferenciaAdiantamento
                 If Not resultado.Sucesso Then Return resultado
 
                 'Bloqueio para não permitir que o item de processo de SI tenha o valor de vínculo superior ao valor da SI.
-                recordset = sqlClientEntity.LoadSqlRecordset(MontarConsultaValidacaoItemProcSIXAdContSI(), Nothing, UAUADODB.CommandTypeEnum.adCmdStoredProc)
+                recordset = sqlClientEntity.LoadSqlRecordset(MontarConsultaValidacaoItemProcSIXAdContSI(infoProcesso.Empresa, infoProcesso.Obra, infoProcesso.NumProcesso), Nothing, UAUADODB.CommandTypeEnum.adCmdStoredProc)
 
                 ' Only the first offending row is described in the message.
                 If Not recordset.EOF Then
@@ -471,7 +475,7 @@ Public Class TransferenciaAdiantamento
                 End If
 
                 'Bloqueio não foi possível gerar uma quantidade de SI de adiantamento que venha a cobrir um vinculo feito com MaxExcedente.
-                recordset = sqlClientEntity.LoadSqlRecordset(MontarConsultaValidacaoAdContSIXAdContSIMed(), Nothing, UAUADODB.CommandTypeEnum.adCmdStoredProc)
+                recordset = sqlClientEntity.LoadSqlRecordset(MontarConsultaValidacaoAdContSIXAdContSIMed(infoProcesso.Empresa, infoProcesso.Obra, infoProcesso.NumProcesso), Nothing, UAUADODB.CommandTypeEnum.adCmdStoredProc)
 
                 If Not recordset.EOF Then
                     resultado.Sucesso = False
@@ -498,6 +502,10 @@ Public Class TransferenciaAdiantamento
     End Function
 
     Private Function MontarConsultaValidacaoItemProcSIXAdContSI() As String
+        Return MontarConsultaValidacaoItemProcSIXAdContSI(_adContSI.Empresa_AdSi, _adContSI.Obra_AdSi, _adContSI.NumProc_AdSi)
+    End Function
+
+    Private Function MontarConsultaValidacaoItemProcSIXAdContSI(empresa As Short, obra As String, numProcesso As Integer) As String
         Try
             ' Rows where the advance SIs on one process item exceed its price by more than one
             ' cent. The cent absorbs rounding. An item with no advance SI gives 0 and is not
@@ -521,9 +529,9 @@ Public Class TransferenciaAdiantamento
                     AND ips.Obra_itsi = '{1}' 
                     AND ips.NumProc_itsi = {2}
                     AND (ISNULL(acs.Preco_AdSi, 0) - ips.Preco_itsi) > 0.01",
-                                 _adContSI.Empresa_AdSi,
-                                 TratarAspasSql(_adContSI.Obra_AdSi),
-                                 _adContSI.NumProc_AdSi)
+                                 empresa,
+                                 TratarAspasSql(obra),
+                                 numProcesso)
         Catch ex As Exception
             Throw
         End Try
@@ -587,6 +595,10 @@ Public Class TransferenciaAdiantamento
     End Function
 
     Private Function MontarConsultaValidacaoAdContSIXAdContSIMed() As String
+        Return MontarConsultaValidacaoAdContSIXAdContSIMed(_adContSI.Empresa_AdSi, _adContSI.Obra_AdSi, _adContSI.NumProc_AdSi)
+    End Function
+
+    Private Function MontarConsultaValidacaoAdContSIXAdContSIMed(empresa As Short, obra As String, numProcesso As Integer) As String
         Try
             ' Advance SIs of the process whose price is below their net linked value, which is
             ' linked value minus excess. Example: price 800, linked 1000 with excess 150 gives 850
@@ -598,9 +610,9 @@ Public Class TransferenciaAdiantamento
                                     WHERE acsm.NumAdContSi_AdSiMed = acs.Num_AdSi) acsm 
                     WHERE acs.Empresa_AdSi = {0} AND acs.Obra_AdSi = '{1}' AND acs.NumProc_AdSi = {2}
                     AND acs.Preco_AdSi < acsm.Valor_AdSiMed",
-                                _adContSI.Empresa_AdSi,
-                                TratarAspasSql(_adContSI.Obra_AdSi),
-                                _adContSI.NumProc_AdSi)
+                                empresa,
+                                TratarAspasSql(obra),
+                                numProcesso)
         Catch ex As Exception
             Throw
         End Try
@@ -652,12 +664,12 @@ Public Class TransferenciaAdiantamento
             ' to True below.
             If CDec(valorParaTransferenciaPorItemDestino) > 0 AndAlso _apropDataPgto Then
                 resultado.Mensagem = String.Format("O valor execedente que foi originado do adiantamento vinculado, não pôde ser transferido para os outros itens do contrato por falta de planejamento a partir do mês {0}, verifique.", infoItemProcSI.PLMes_itsi.ToString("MM/yyyy"))
-                resultado.Mensagem = String.Format("Empresa: {0}", listaSIPend.First.Empresa_si)
-                resultado.Mensagem = String.Format("Obra: {0}", listaSIPend.First.Obra_si)
-                resultado.Mensagem = String.Format("Produto: {0}", listaSIPend.First.Prod_si)
-                resultado.Mensagem = String.Format("Item: {0}", listaSIPend.First.Item_si)
-                resultado.Mensagem = String.Format("Serviço: {0}", listaSIPend.First.Comp_si)
-                resultado.Mensagem = String.Format("Insumo: {0}", listaSIPend.First.Ins_si)
+                resultado.Mensagem = String.Format("Empresa: {0}", listaSIPend.FirstOrDefault()?.Empresa_si)
+                resultado.Mensagem = String.Format("Obra: {0}", listaSIPend.FirstOrDefault()?.Obra_si)
+                resultado.Mensagem = String.Format("Produto: {0}", listaSIPend.FirstOrDefault()?.Prod_si)
+                resultado.Mensagem = String.Format("Item: {0}", listaSIPend.FirstOrDefault()?.Item_si)
+                resultado.Mensagem = String.Format("Serviço: {0}", listaSIPend.FirstOrDefault()?.Comp_si)
+                resultado.Mensagem = String.Format("Insumo: {0}", listaSIPend.FirstOrDefault()?.Ins_si)
                 resultado.Mensagem = String.Format("Valor gerado para transferência de custo: {0}", valorParaTransferenciaPorItemDestino.ToString("N2"))
                 resultado.Mensagem = ""
                 resultado.Mensagem = "Observação: Processo de adiantamento de contrato configurado para apropriação de custo por data de pagamento."
@@ -1136,8 +1148,7 @@ Public Class TransferenciaAdiantamento
 
     ''' <summary>
     ''' Moves valorPraTransferir from the given source SIs onto the SIs of one destination contract
-    ''' item. The transfer type is not set here, so the value from the constructor is what gets
-    ''' recorded.
+    ''' item. Every SI moved here is recorded as a move between contract items.
     ''' </summary>
     Public Function TransferirAdiantamentoEntreItensContrato(itemContratoDestino As Integer,
                                                             codigoMedicao As Integer,
@@ -1169,6 +1180,7 @@ Public Class TransferenciaAdiantamento
 
             _listaVinculosGeracaoSI = New List(Of ItemProcSIInfo)
             MedicaoDestino = codigoMedicao
+            _tipoTransferencia = tipoTransf.EntreItensDoContrato
             ' The advance number comes from the first entry, so the list is expected to hold SIs
             ' of one advance.
             NumeroAdiantamento = listAdContSIorigem.First.NumAd_AdSi
