@@ -251,8 +251,8 @@ Partial Public Class TransferenciaCustoPedidos
             Dim listaSePedidosRepetidos As New List(Of ItemPedSIInfo)()
             resultado.Sucesso = True
 
-            ' Requisições with NumPedFrete_ReqComp = 0 have no freight order and are skipped.
-            For Each requisicao In _listaRequisicoesPedidosFreteValidacao.Where(Function(p) p.NumPedFrete_ReqComp <> 0).ToList()
+            ' Only requisições whose freight order is this pedido are checked.
+            For Each requisicao In _listaRequisicoesPedidosFreteValidacao.Where(Function(p) p.NumPedFrete_ReqComp = pedido).ToList()
 
                 For Each PedidoSI In _listaItemPedSiReqPedFreteValidacao.Where(Function(pedFrete) pedFrete.NumPedido_pedsi = requisicao.Num_ReqComp).ToList()
                     ' The same eight-field dedup as the other checks. Pedido_pedsi is part of the
