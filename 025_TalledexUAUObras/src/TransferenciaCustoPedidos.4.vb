@@ -537,7 +537,7 @@ Retorno:
                 ' simulation insert can be appended to the same command.
                 cmdSql = String.Format("INSERT INTO AprovacaoFechamentoCompra
                             SELECT afc.[Empresa_apFC]
-                                       ,afc.[Obra_apFC]
+                                       ,'{1}'
                                        ,afc.[NumeroSim_apFC]
                                        ,afc.[NumCot_apFC]
                                        ,afc.[UsrAprov_apFC]
