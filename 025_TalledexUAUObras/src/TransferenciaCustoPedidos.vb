@@ -31,8 +31,8 @@ Partial Public Class TransferenciaCustoPedidos
     Private _listaAprovacoesSimulacaoConf As List(Of AprovacaoSimulacaoConfInfo)
     Private _listaTransporteConf As List(Of TransporteConfInfo)
     ''' <summary>
-    ''' Created at construction because MontarListaVinculosTransporteCot adds to it rather than
-    ''' assigning it on the path where links are kept.
+    ''' Created at construction; MontarListaVinculosTransporteCot recreates it before adding the
+    ''' links it keeps.
     ''' </summary>
     Private _listaTranspSI As New List(Of TranspSiInfo)
     Private _listaDadosProcCotValidacao As List(Of Dados_ProcInfo)
@@ -114,6 +114,7 @@ Partial Public Class TransferenciaCustoPedidos
             _listaPlanTransfCusto = listaPlanejamentoTransf
             ' Cleared so an early exit does not leave the previous call's order codes behind.
             _pedidosListados = ""
+            _cotacoesPedidos = ""
             ' The query result is copied into a list so freight orders can be appended to it.
             _listaPedidosTransf = gerPedido.ConsultarPedidosPorPlanejamento(empresa, obraOrigem, chavePlanejamento).GetToList(Of PedidosInfo)()
             ' Freight orders tied to requisitions without a plan link are appended before the
@@ -406,6 +407,7 @@ Partial Public Class TransferenciaCustoPedidos
                 cot = Split(_cotacoesPedidos, ",").ToList
                 cot = cot.Distinct.ToList
 
+                _listaTranspSI = New List(Of TranspSiInfo)
                 For Each i In cot
                     For Each v In listaVinculosTransp.Where(Function(x) x.Numcot_TransSi = i).ToList
                         ' A transport link is kept only when no plan row has the same quote,
@@ -433,7 +435,7 @@ Partial Public Class TransferenciaCustoPedidos
                                                .ItemItensContrato_TransSi = If(Not v.IsColumnNull("ItemItensContrato_TransSi"), v.ItemItensContrato_TransSi, 0)
                                                })
                         Else
-                            _listaTranspSI = New List(Of TranspSiInfo)
+                            Continue For
                         End If
                     Next
                 Next
