@@ -220,11 +220,12 @@ Public Class TransferenciaEstoque
                         Else
                             ' Value-based branch: QtdeTransf holds an amount of money, not a
                             ' quantity. Example: stock value 300 against pending 500 moves the
-                            ' gross price rounded to 2 places and leaves 200 pending; stock 800
+                            ' gross price, less what earlier pending months took, rounded to 2
+                            ' places and leaves 200 pending; stock 800
                             ' against pending 500 moves 500 and carries 300 to the next pending
                             ' month.
                             If CDec(PrecoUnitEstoque) <= CDec(_siPendAdim.Preco_si) Then
-                                QtdeTransf = MetodosGerais.Round(CDbl(_estoqueTemp.GetColumn("PrecoBruto")), 2, MidpointRounding.AwayFromZero)
+                                QtdeTransf = MetodosGerais.Round(CDbl(_estoqueTemp.GetColumn("PrecoBruto")) - (CDec(_estoqueTemp.Preco_tmp) - CDec(PrecoUnitEstoque)), 2, MidpointRounding.AwayFromZero)
                                 _siPendAdim.Preco_si = CDec(_siPendAdim.Preco_si) - CDec(PrecoUnitEstoque)
                                 PrecoUnitEstoque = 0
                             Else
@@ -240,8 +241,8 @@ Public Class TransferenciaEstoque
 
                             ' Here the share is the amount over the source row's price, e.g. 150
                             ' of 600 moves a quarter of each adjustment value. The share is taken
-                            ' before the amount is capped below.
-                            fator = QtdeTransf / _itemProcSI.Preco_itsi
+                            ' before the amount is capped below and is limited to one.
+                            fator = Math.Min(1.0, QtdeTransf / _itemProcSI.Preco_itsi)
                             Perc_Acres = MetodosGerais.Dec(_itemProcSI.ValAcrescimo_itsi) * MetodosGerais.Dec(fator)
                             Perc_Desc = MetodosGerais.Dec(_itemProcSI.ValDesconto_itsi) * MetodosGerais.Dec(fator)
                             Perc_ParcExcl = MetodosGerais.Dec(_itemProcSI.ValParcelaExcluida_itsi) * MetodosGerais.Dec(fator)
