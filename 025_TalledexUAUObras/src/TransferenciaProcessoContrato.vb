@@ -879,11 +879,11 @@ Public Class TransferenciaProcessoContrato
                     cmdSQL.AdicionarComando(MontarDeleteContratos(_listaPlanTransfCusto.First.Empresa, contratos.First.CodCont_ContPl, _listaPlanTransfCusto.First.ObraOrigem, _listaPlanTransfCusto.First.ProdutoOrigem))
                 Else
 
+                    cmdSQL.AdicionarComando(MontarDeleteContratos(_listaPlanTransfCusto.First.Empresa, contratos.First.CodCont_ContPl, _listaPlanTransfCusto.First.ObraOrigem, _listaPlanTransfCusto.First.ProdutoOrigem))
+
                     cmdSQL.AdicionarComando(MontarInsertContratoPL(contratos.ToList, listaCompInsDest))
 
                     cmdSQL.AdicionarComando(MontarInsertMedicaoPL(contratos.Key))
-
-                    cmdSQL.AdicionarComando(MontarDeleteContratos(_listaPlanTransfCusto.First.Empresa, contratos.First.CodCont_ContPl, _listaPlanTransfCusto.First.ObraOrigem, _listaPlanTransfCusto.First.ProdutoOrigem))
                 End If
             Next
 
@@ -1193,6 +1193,7 @@ Public Class TransferenciaProcessoContrato
                                                 .Ins_medpl = info.InsumoDestino,
                                                 .Mes_medpl = vinculo.Mes_medpl,
                                                 .CodCont_medpl = vinculo.CodCont_medpl,
+                                                .NumMed_medpl = vinculo.NumMed_medpl,
                                                 .Valor_medpl = vinculo.Valor_medpl
             })
 
@@ -1405,10 +1406,11 @@ Public Class TransferenciaProcessoContrato
                                         AND Serv_medpl = {6}
                                         AND Ins_medpl = {7} 
                                         AND Mes_medpl = {8}
-                                        AND CodCont_medpl = {9};", Str(medPL.Valor_medpl), _listaPlanTransfCusto(indicePlan).Empresa,
+                                        AND CodCont_medpl = {9}
+                                        AND NumMed_medpl = {10};", Str(medPL.Valor_medpl), _listaPlanTransfCusto(indicePlan).Empresa,
                                                            _listaPlanTransfCusto(indicePlan).ObraDestino.Quotes, _listaPlanTransfCusto(indicePlan).ProdutoDestino, _listaPlanTransfCusto(indicePlan).ContratoDestino,
                                                            _listaPlanTransfCusto(indicePlan).ItemDestino.Quotes, _listaPlanTransfCusto(indicePlan).ServicoDestino.Quotes, _listaPlanTransfCusto(indicePlan).InsumoDestino.Quotes,
-                                                           medPL.Mes_medpl.ToString("MM/dd/yyyy").Quotes, medPL.CodCont_medpl))
+                                                           medPL.Mes_medpl.ToString("MM/dd/yyyy").Quotes, medPL.CodCont_medpl, medPL.NumMed_medpl))
                     Else
                         AddVinculosPLTransferidosDestino(_listaPlanTransfCusto(indicePlan), medPL)
                         builder.AppendLine(MontarInsertMedicaoPL(_listaPlanTransfCusto(indicePlan), medPL))
@@ -1516,8 +1518,8 @@ Public Class TransferenciaProcessoContrato
                                          AND PLMes_AdSi = {8}
                                          AND ISNULL(ItemCont_AdSi, 0) = {9} 
                                          AND NumProc_AdSi = {10} 
-                                         AND NumAd_AdSi = {11};", Str(adContSi.Preco_AdSi), adContSi.Empresa_AdSi, adContSi.Obra_AdSi.Quotes,
-                                            adContSi.Prod_AdSi, adContSi.Contrato_AdSi, adContSi.Item_AdSi.Quotes, adContSi.Comp_AdSi.Quotes, adContSi.InsumoPL_AdSi.Quotes,
+                                         AND NumAd_AdSi = {11};", Str(adContSi.Preco_AdSi), adContSi.Empresa_AdSi, plan.ObraDestino.Quotes,
+                                            plan.ProdutoDestino, plan.ContratoDestino, plan.ItemDestino.Quotes, plan.ServicoDestino.Quotes, plan.InsumoDestino.Quotes,
                                             adContSi.PLMes_AdSi.ToString("MM/dd/yyyy").Quotes, adContSi.ItemCont_AdSi, adContSi.NumProc_AdSi, adContSi.NumAd_AdSi))
                     Else
                         AddAdContSITransferidosDestino(plan, adContSi)
@@ -1641,8 +1643,13 @@ Public Class TransferenciaProcessoContrato
                     builder.AppendLine(String.Format(" UPDATE AdContSIMed
                                      SET Valor_AdSiMed = Valor_AdSiMed + {0},
 	                                     ValorExcedente_AdSiMed = ISNULL(ValorExcedente_AdSiMed, 0) + {1}
-                                     WHERE NumAdContSi_AdSiMed = {2};", Str(adContSiMed.Valor_AdSiMed), Str(Dbl(adContSiMed.GetValueColumn("ValorExcedente_AdSiMed"))),
-                                        subSelectAdContSi))
+                                     WHERE NumAdContSi_AdSiMed = {2}
+                                     AND Contrato_AdSiMed = {3}
+                                     AND CodMed_AdSiMed = {4}
+                                     AND InsMed__AdSiMed = {5}
+                                     AND NumAdiantVinc_AdSiMed = {6};", Str(adContSiMed.Valor_AdSiMed), Str(Dbl(adContSiMed.GetValueColumn("ValorExcedente_AdSiMed"))),
+                                        subSelectAdContSi, adContSiMed.Contrato_AdSiMed, adContSiMed.CodMed_AdSiMed,
+                                        adContSiMed.InsMed__AdSiMed.Quotes, adContSiMed.NumAdiantVinc_AdSiMed))
                 Else
                     AddAdContSIMedTransferidosDestino(plan, adContSiMed)
                     builder.AppendLine(String.Format("INSERT INTO AdContSiMed
