@@ -26,6 +26,7 @@ Partial Public Class TransferenciaProcessoPagamento
     Private Function DeletarItensTransferencia(empresa As Int16, processoOrigem As Integer, obraOrigem As String, ordemCompraOrigem As Integer, arrayNumNfes As String) As String
         Dim deletarItens As New System.Text.StringBuilder
         Try
+            obraOrigem = If(obraOrigem, "").Replace("'", "''")
             deletarItens.AppendLine($"DELETE 
                              FROM RelAdmObraProcVinc
                              WHERE Empresa_RelProcVinc = {empresa} 
@@ -474,7 +475,7 @@ Partial Public Class TransferenciaProcessoPagamento
                                NumParc_RelProc, NumNfe_RelProc, ObraRelAdm_RelProc,
                                NumRelAdm_RelProc)
                         SELECT raop.Empresa_RelProc, '{obraDestino}', {processoDestino},
-                               raop.NumParc_RelProc, raop.NumNfe_RelProc, '{obraDestino}',
+                               raop.NumParc_RelProc, raop.NumNfe_RelProc, raop.ObraRelAdm_RelProc,
                                raop.NumRelAdm_RelProc
                           FROM RelAdmObraProc AS raop
                         WHERE raop.Empresa_RelProc = {empresa} 
