@@ -458,6 +458,7 @@ Partial Public Class TransferenciaProcessoPagamento
                                             AND Item_itsi = {Me._listaPlanTransfCusto(indexPlanTransfCusto).ItemDestino.Quotes()} 
                                             AND Comp_itsi = {Me._listaPlanTransfCusto(indexPlanTransfCusto).ServicoDestino.Quotes()} 
                                             AND InsumoPL_itsi = {Me._listaPlanTransfCusto(indexPlanTransfCusto).InsumoDestino.Quotes()}
+                                            AND Empresa_itsi = {Me._listaPlanTransfCusto(indexPlanTransfCusto).Empresa}
                                             AND PLMes_itsi = {vinc.PLMes_itsi.ToString("MM/dd/yyyy").Quotes()} 
                                             AND NumProc_itsi = {processoDestino} 
                                             AND InsumoProc_itsi = {vinc.InsumoProc_itsi.Quotes()};")
