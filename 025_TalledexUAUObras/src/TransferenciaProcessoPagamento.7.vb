@@ -27,10 +27,12 @@ Partial Public Class TransferenciaProcessoPagamento
         Try
             Dim retorno As New Text.StringBuilder
             For Each vinc In vinculos
-                ' Matches only the product origin against the link's process insumo, and the
+                ' Matches the five origin keys of the plan entry against the link, and the
                 ' first match wins. Links with no matching plan entry produce no INSERT and
                 ' are dropped silently.
-                Dim index = _listaPlanTransfCusto.FindIndex(Function(x) x.ProdutoOrigem = vinc.InsumoProc_PrVinc)
+                Dim index = _listaPlanTransfCusto.FindIndex(Function(x) x.ProdutoOrigem = vinc.Prod_PrVinc And x.ContratoOrigem = vinc.Contrato_PrVinc And
+                                                                x.ServicoOrigem.ToUpper = vinc.Comp_PrVinc.ToUpper And x.ItemOrigem = vinc.Item_PrVinc And
+                                                                x.InsumoOrigem.ToUpper = vinc.InsumoPL_PrVinc.ToUpper)
                 If index <> -1 Then
                     ' Each INSERT ends with ';', so the returned string is one batch. The
                     ' string is empty when no link matched. Nothing is queued on cmdSQL here;
@@ -95,6 +97,7 @@ Partial Public Class TransferenciaProcessoPagamento
                 index = _listaPlanTransfCusto.FindIndex(Function(x As PlanejamentoOrigemDestino) x.ProdutoOrigem = vinc.Prod_itsi And x.ContratoOrigem = vinc.Contrato_itsi And
                                                                             x.ServicoOrigem.ToUpper = vinc.Comp_itsi.ToUpper And x.ItemOrigem = vinc.Item_itsi And
                                                                             x.InsumoOrigem.ToUpper = vinc.InsumoPL_itsi.ToUpper)
+                If index = -1 Then Continue For
 
                 ' This refers to the parameter, which shadows the field of the same name, not
                 ' to Me._listaSaidaProcessos.
@@ -102,10 +105,10 @@ Partial Public Class TransferenciaProcessoPagamento
 
                     rsSaida = objSaida.ConsultarAplicacaoPorSI(vinc.Empresa_itsi, vinc.Obra_itsi, vinc.PLMes_itsi, -1L)
 
+                    ' The filter keeps only the rows for the current exit. When none
+                    ' remain, EOF is true and the loop stops.
+                    rsSaida.Filter = $"NumSai_saisi = {saida.NumSai_sai}"
                     Do While Not rsSaida.EOF
-                        ' The filter keeps only the rows for the current exit. When none
-                        ' remain, EOF is true and the loop stops.
-                        rsSaida.Filter = $"NumSai_saisi = {saida.NumSai_sai}"
                         If Not rsSaida.EOF Then
                             ' When numProcessoDestino is left at 0, the new rows keep the
                             ' origin process number.
