@@ -24,16 +24,16 @@ Partial Public Class TransferenciaProcessoPagamento
                 msgTransferidos = ""
                 vinculosProc = New List(Of ItemProcSIInfo)
                 For Each vinc In processo.ToList
-                    ' Duplicate links are listed once. The key leaves out InsumoPL_itsi, so links
-                    ' that differ only there are reported once, and only the first one's InsumoPL
-                    ' is checked against the plan.
+                    ' Duplicate links are listed once. The key includes InsumoPL_itsi, so links
+                    ' that differ only there are each reported and checked against the plan.
                     If vinculosProc.FindIndex(Function(vinculoProc) vinculoProc.Empresa_itsi = vinc.Empresa_itsi And
                                                                 vinculoProc.Obra_itsi = vinc.Obra_itsi And
                                                                 vinculoProc.Grupo_itsi = vinc.Grupo_itsi And
                                                                 vinculoProc.Prod_itsi = vinc.Prod_itsi And
                                                                 vinculoProc.Contrato_itsi = vinc.Contrato_itsi And
                                                                 vinculoProc.Item_itsi = vinc.Item_itsi And
-                                                                vinculoProc.Comp_itsi = vinc.Comp_itsi) = -1 Then
+                                                                vinculoProc.Comp_itsi = vinc.Comp_itsi And
+                                                                vinculoProc.InsumoPL_itsi = vinc.InsumoPL_itsi) = -1 Then
                         msgItemCusto = "Empresa: " & vinc.Empresa_itsi & vbNewLine &
                                        "Obra origem: " & vinc.Obra_itsi & vbNewLine &
                                        "Produto origem: " & vinc.Prod_itsi & vbNewLine &
