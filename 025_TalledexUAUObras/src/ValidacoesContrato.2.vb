@@ -744,7 +744,7 @@ Partial Public Class ValidacoesContrato
                     strMensagem = strMensagem & vbCrLf & "A medição possui adiantamentos vinculados com valor maior que o " & _
                                                          "adiantamento do contrato."
                     strMensagem = strMensagem & vbCrLf & "Medição: " & lngMedicao
-                    strMensagem = strMensagem & vbCrLf & "Adiantamento: " & Rst.Fields("CodMed_AdMed").Value
+                    strMensagem = strMensagem & vbCrLf & "Adiantamento: " & Rst.Fields("Num_AdCont").Value
                     strMensagem = strMensagem & vbCrLf & "Num Processo: " & Rst.Fields("NumProc_AdCont").Value
                     strMensagem = strMensagem & vbCrLf & "Valor Vinc na Medição: " & Rst.Fields("ValorVincMedicao").Value
                     strMensagem = strMensagem & vbCrLf & "Valor Adiant Contrato: " & Rst.Fields("TotalAdiantamento").Value
