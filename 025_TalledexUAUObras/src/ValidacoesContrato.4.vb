@@ -57,7 +57,7 @@ FROM
              DadosProcParam.CasaDecQtde_ProcPar AS CasaDecQtde_dproc ,
              DadosProcParam.CasaDecPreco_ProcPar AS CasaDecPreco_dproc ,
              DadosProcParam.Adiantamento_ProcPar AS Adiantamento_dproc ,
-             SUM(((ValorParc_Proc + Acres.valorAcresc) - DescN.DescNormal)) AS ValorLiq_dproc ,
+             SUM(((ValorParc_Proc + ISNULL(Acres.valorAcresc, 0)) - ISNULL(DescN.DescNormal, 0))) AS ValorLiq_dproc ,
              MAX(Anexos_proc) AS Anexos_dproc
       FROM Dados_Proc WITH (NOLOCK)
       INNER JOIN Parc_Proc WITH (NOLOCK) ON Parc_Proc.Empresa_Proc = Dados_Proc.Empresa_proc
@@ -95,7 +95,7 @@ FROM
                DadosProcParam.CasaDecQtde_ProcPar ,
                DadosProcParam.CasaDecPreco_ProcPar ,
                DadosProcParam.Adiantamento_ProcPar
-      UNION SELECT ContasPagas.Empresa_pag AS Empresa_dproc ,
+      UNION ALL SELECT ContasPagas.Empresa_pag AS Empresa_dproc ,
                    ContasPagas.ObraProc_Pag AS Obra_dproc ,
                    ContasPagas.NumProc_Pag AS NumProc_dproc ,
                    ContasPagas.CodForn_Pag AS CodForn_dproc ,
@@ -108,7 +108,7 @@ FROM
                    DadosProcParam.CasaDecQtde_ProcPar AS CasaDecQtde_dproc ,
                    DadosProcParam.CasaDecPreco_ProcPar AS CasaDecPreco_dproc ,
                    DadosProcParam.Adiantamento_ProcPar AS Adiantamento_dproc ,
-                   SUM(ValorProc_Pag + DescN.DescNormal) AS Valor ,
+                   SUM(ValorProc_Pag + ISNULL(DescN.DescNormal, 0)) AS Valor ,
                    MAX(Anexos_pag) AS Anexos_dproc
       FROM ContasPagas WITH (NOLOCK)
       INNER JOIN DadosProcParam WITH (NOLOCK) ON ContasPagas.Empresa_pag = DadosProcParam.Empresa_ProcPar
