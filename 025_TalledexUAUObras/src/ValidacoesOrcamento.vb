@@ -527,7 +527,7 @@ Public Class ValidacoesOrcamento
             End If
 
             'Validando se já existe cif como encargo na composição, quando o usuário informa a opção encargo = Sim
-            If alterouEncargo Then
+            If alterouEncargo AndAlso encargo.Equals(enEncargo.enSim) Then
                 resultado = ValidarInsumoEncargo(insumo)
                 Return resultado
             End If
