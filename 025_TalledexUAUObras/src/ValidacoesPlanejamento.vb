@@ -217,7 +217,7 @@ Public Class ValidacoesPlanejamento
                 strConsulta = MontarConsultaParametrizacoes(empresa, obra, produto, contrato)
             End If
 
-            rs = _sqlClientEntity.LoadSqlRecordset(strConsulta, Nothing, CommandTypeEnum.adCmdStoredProc)
+            rs = _sqlClientEntity.LoadSqlRecordset(strConsulta, Nothing, CommandTypeEnum.adCmdText)
 
             Do While Not rs.EOF
                 sbMotivo.Clear()
