@@ -86,9 +86,7 @@ Public Module FieldsHelpers
                                                       Return
                                                   End If
                                                   ' Null becomes Nothing for reference and nullable
-                                                  ' types and 0 or False for primitives. An enum
-                                                  ' property throws, because an empty string parses to
-                                                  ' no member.
+                                                  ' types and 0 or False for primitives and enums.
                                                   prop.SetValue(oItem, ChangeTypeDefaultNoError(Nothing, prop.PropertyType, column))
                                                   Return
                                               End If
@@ -149,10 +147,11 @@ Public Module FieldsHelpers
 
             ' Convert.ChangeType cannot target an enum, so enums always reach this branch.
             ' Enum.Parse accepts either a member name or a number, such as 2 read as "2". A
-            ' nullable enum is not IsEnum and gets Nothing.
-            If T.IsEnum Then
+            ' nullable enum is parsed as its underlying enum, and Nothing gets the default.
+            Dim eType As Type = If(Nullable.GetUnderlyingType(T), T)
+            If eType.IsEnum AndAlso value IsNot Nothing Then
                 Try
-                    oValueDestino = [Enum].Parse(T, CStr(value))
+                    oValueDestino = [Enum].Parse(eType, CStr(value))
                 Catch
                     Throw New Exception(String.Format("O valor [{0}] vindo do banco de dados para o campo [{1}], não é equivalente a uma conversão implicita para o enumerador.", value, nameColumn))
                 End Try
