@@ -92,9 +92,9 @@ Public Class Info
 
     Public Overrides Function Equals(obj As Object) As Boolean
 
-        ' A non-Info argument throws instead of returning False.
+        ' A non-Info argument, including Nothing, is never equal.
         If TypeOf obj Is Info = False Then
-            Throw New Exception("A comparação só pode ser feita entre objetos que implementem a interface UAU_DAL.INFO")
+            Return False
         End If
 
         ' Public property names are used as column names, so every public property needs a
