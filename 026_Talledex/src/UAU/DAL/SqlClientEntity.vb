@@ -66,9 +66,9 @@ Public Class SqlClientEntity
             If param.Type <> UAUADODB.DataTypeEnum.adVarWChar Then
                 ParamDeclaratedSql &= UAUADODBUtil.CriaDeclaracaoSqlParameter(param) & ";"
             Else
-                ' Each adVarWChar parameter is declared as CHAR(1) and filled from a positional ?
-                ' marker, so the CAST keeps only its first character.
-                ParamDeclaratedSql &= String.Format("DECLARE {0} as char(1);set {0}=CAST(? AS CHAR(1));", param.Name)
+                ' Each adVarWChar parameter is declared as NVARCHAR(MAX) and filled from a positional ?
+                ' marker, so the whole Unicode value is kept.
+                ParamDeclaratedSql &= String.Format("DECLARE {0} as nvarchar(max);set {0}=CAST(? AS NVARCHAR(MAX));", param.Name)
             End If
             ' ADO binds ? markers by position, so append order must match the order of the
             ' declarations in the text.
