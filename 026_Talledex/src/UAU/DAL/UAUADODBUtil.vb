@@ -194,6 +194,9 @@ Public Module UAUADODBUtil
                 Case DataTypeEnum.adChar, DataTypeEnum.adVarChar
                     Dec &= "(" & Param.Size & ")"
 
+                Case DataTypeEnum.adBinary
+                    If Param.Size > 0 Then Dec &= "(" & Param.Size & ")"
+
                 Case DataTypeEnum.adNumeric, DataTypeEnum.adDecimal
                     ' A zero precision is filled from Size, which changes the caller's Parameter
                     ' object itself. For example, Size 18 and NumericScale 2 give "NUMERIC(18,2)".
@@ -218,27 +221,27 @@ Public Module UAUADODBUtil
     ''' <remarks></remarks>
     Public Function NetSQlDbTypeTOAdodbSqlType(ByVal TipoOrigem As Data.SqlDbType) As DataTypeEnum
         Select Case System.Enum.GetName(TipoOrigem.GetType, TipoOrigem)
-            Case "System.Data.SqlTypes.Boolean"
+            Case "Bit"
                 Return DataTypeEnum.adBoolean
-            Case "System.Data.SqlTypes.Byte"
+            Case "TinyInt"
                 Return DataTypeEnum.adUnsignedTinyInt
-            Case "System.Data.SqlTypes.Char"
+            Case "Char"
                 Return DataTypeEnum.adChar
-            Case "System.Data.SqlTypes.DateTime"
+            Case "DateTime"
                 Return DataTypeEnum.adDate
-            Case "System.Data.SqlTypes.Decimal"
+            Case "Decimal"
                 Return DataTypeEnum.adCurrency
-            Case "System.Data.SqlTypes.Double"
+            Case "Float"
                 Return DataTypeEnum.adDouble
-            Case "System.Data.SqlTypes.Int16"
+            Case "SmallInt"
                 Return DataTypeEnum.adSmallInt
-            Case "System.Data.SqlTypes.SqlInt32"
+            Case "Int"
                 Return DataTypeEnum.adInteger
-            Case "System.Data.SqlTypes.Int64"
+            Case "BigInt"
                 Return DataTypeEnum.adBigInt
             Case "System.Data.SqlTypes.SByte"
                 Return DataTypeEnum.adTinyInt
-            Case "System.Data.SqlTypes.Single"
+            Case "Real"
                 Return DataTypeEnum.adSingle
             Case "System.Data.SqlTypes.UInt16"
                 Return DataTypeEnum.adUnsignedSmallInt
@@ -246,9 +249,9 @@ Public Module UAUADODBUtil
                 Return DataTypeEnum.adUnsignedInt
             Case "System.Data.SqlTypes.Uint64"
                 Return DataTypeEnum.adUnsignedBigInt
-            Case "System.Data.SqlTypes.Text"
+            Case "Text"
                 Return DataTypeEnum.adLongVarChar
-            Case "System.Data.SqlTypes.String"
+            Case "VarChar"
                 Return DataTypeEnum.adVarChar
             ' Any name not listed falls to adVarChar.
             Case Else
@@ -266,38 +269,38 @@ Public Module UAUADODBUtil
     Public Function SystemTypeToAdoDBType(ByVal TipoOrigem As System.Type) As DataTypeEnum
 
         Select Case TipoOrigem.FullName
-            Case "System.Data.SqlTypes.Boolean"
+            Case "System.Boolean"
                 Return DataTypeEnum.adBoolean
-            Case "System.Data.SqlTypes.Byte"
+            Case "System.Byte"
                 Return DataTypeEnum.adUnsignedTinyInt
-            Case "System.Data.SqlTypes.Char"
+            Case "System.Char"
                 Return DataTypeEnum.adChar
-            Case "System.Data.SqlTypes.DateTime"
+            Case "System.DateTime"
                 Return DataTypeEnum.adDate
-            Case "System.Data.SqlTypes.Decimal"
+            Case "System.Decimal"
                 Return DataTypeEnum.adCurrency
-            Case "System.Data.SqlTypes.Double"
+            Case "System.Double"
                 Return DataTypeEnum.adDouble
-            Case "System.Data.SqlTypes.Int16"
+            Case "System.Int16"
                 Return DataTypeEnum.adSmallInt
-            Case "System.Data.SqlTypes.SqlInt32"
+            Case "System.Int32", "System.Data.SqlTypes.SqlInt32"
                 Return DataTypeEnum.adInteger
-            Case "System.Data.SqlTypes.Int64"
+            Case "System.Int64"
                 Return DataTypeEnum.adBigInt
-            Case "System.Data.SqlTypes.SByte"
+            Case "System.SByte"
                 Return DataTypeEnum.adTinyInt
-            Case "System.Data.SqlTypes.Single"
+            Case "System.Single"
                 Return DataTypeEnum.adSingle
-            Case "System.Data.SqlTypes.UInt16"
+            Case "System.UInt16"
                 Return DataTypeEnum.adUnsignedSmallInt
-            Case "System.Data.SqlTypes.Uint32"
+            Case "System.UInt32"
                 Return DataTypeEnum.adUnsignedInt
-            Case "System.Data.SqlTypes.Uint64"
+            Case "System.UInt64"
                 Return DataTypeEnum.adUnsignedBigInt
             Case "System.Data.SqlTypes.Text"
                 Return DataTypeEnum.adLongVarChar
 
-            Case "System.Data.SqlTypes.String"
+            Case "System.String"
                 Return DataTypeEnum.adVarChar
 
             ' Any type name not listed is declared as adVarChar.
@@ -615,7 +618,7 @@ Public Module UAUADODBUtil
                     ' Retries as if UAUSVR were requested and pooling were allowed. The result is
                     ' cached before it is checked, so an empty result is not kept as a hit,
                     ' because the check at the top treats "" as empty.
-                    connStringTmp = GetConnectionStringUAU(SenhaRole, True, True)
+                    connStringTmp = GetConnectionStringUAU(passwordRole, True, True)
 
                     CacheConnectionString.CacheStringConexao = connStringTmp
 
@@ -638,7 +641,7 @@ Public Module UAUADODBUtil
         Dim connStringTmp As String = ""
         Try
             Dim ConnectString As String = ConfigurationManager.AppSettings(BusinessEntity.DefaultConnectionStringConfig)
-            Dim passwordRole As String = ConfigurationManager.AppSettings(BusinessEntity.UauRolePass)
+            Dim passwordRole As String = If(ConfigurationManager.AppSettings(BusinessEntity.UauRolePass), "")
 
             Dim criptografia As New Utils.Criptografia
 
@@ -997,7 +1000,8 @@ Public Module UAUADODBUtil
                 arConnStr = ConnStr.Split(";")
                 For Each connectionValue As String In arConnStr
                     ' Keys are lowercased but not trimmed. Values keep only the text between the
-                    ' first and second "=". Segments such as provider and "OLE DB Services" are
+                    ' first and second "=", except the password, which keeps everything after the
+                    ' first "=". Segments such as provider and "OLE DB Services" are
                     ' ignored, because SqlClient does not accept them.
                     Select Case connectionValue.Split("=")(0).ToLower
                         Case "data source"
@@ -1007,7 +1011,7 @@ Public Module UAUADODBUtil
                         Case "user id"
                             cnString.UserID = connectionValue.Split("=")(1)
                         Case "password"
-                            cnString.Password = connectionValue.Split("=")(1)
+                            cnString.Password = connectionValue.Substring(connectionValue.IndexOf("=") + 1)
                     End Select
                 Next
 
@@ -1025,7 +1029,9 @@ Public Module UAUADODBUtil
                     ' ConnectTimeout is only the time allowed to open the connection. Command
                     ' timeouts stay at the SqlCommand default.
                     cnStringTmp.ConnectTimeout = 210
-                    cn.ConnectionString = cnStringTmp.ToString
+                    If cn.State = ConnectionState.Closed Then
+                        cn.ConnectionString = cnStringTmp.ToString
+                    End If
 
                     ' Language and date format are set only on a fresh open. An already open cn
                     ' keeps its current session settings.
