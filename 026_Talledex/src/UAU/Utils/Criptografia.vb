@@ -246,7 +246,7 @@ Namespace UAU.Utils
 
                 Next i
 
-                codigoAscii = Left(codigoAscii, Len(codigoAscii) - 1)
+                If Len(codigoAscii) > 0 Then codigoAscii = Left(codigoAscii, Len(codigoAscii) - 1)
 
                 Return codigoAscii
 
