@@ -46,6 +46,7 @@ Public Module Values
         End If
 
         ' This comparison is late-bound, so an enum or numeric value equal to Codigo matches.
+        If TypeOf oValue Is Boolean AndAlso CBool(oValue) Then oValue = 1
         Dim attribute As ValuesAttribute = valueAttrs.FirstOrDefault(Function(x) x.Codigo = oValue)
 
         If attribute Is Nothing Then
@@ -71,6 +72,7 @@ Public Module Values
             Return Integer.MinValue
         End If
 
+        If TypeOf oValue Is Boolean AndAlso CBool(oValue) Then oValue = 1
         Dim attribute As ValuesAttribute = valueAttrs.FirstOrDefault(Function(x) x.Codigo = oValue)
 
         If attribute Is Nothing Then
