@@ -21,8 +21,9 @@ Imports System.ServiceProcess
     Private Sub ServiceInstaller1_AfterInstall(sender As Object, e As InstallEventArgs) Handles UauWebSVC.AfterInstall
 
         ' This name must match the ServiceName set in the installer.
-        Dim sc As New ServiceController("UauWebSVC")
-        sc.Start()
+        Using sc As New ServiceController("UauWebSVC")
+            sc.Start()
+        End Using
 
     End Sub
 
