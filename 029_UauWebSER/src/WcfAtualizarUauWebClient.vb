@@ -9,7 +9,11 @@ Public Class WcfAtualizarUauWebClient
 
     Private AtualizadorUauWeb As IAtualizarUauWeb
 
+    Private FabricaUauWeb As DuplexChannelFactory(Of IAtualizarUauWeb)
+
     Private AtualizadorGermodulos As IAtualizadorGerModulosSvc
+
+    Private FabricaGermodulos As DuplexChannelFactory(Of IAtualizadorGerModulosSvc)
 
 
     Private Parametros As String
@@ -43,6 +47,8 @@ Public Class WcfAtualizarUauWebClient
             ' Creating the channel does not connect. The connection opens on the first call, so an
             ' absent service fails there, not here.
             AtualizadorUauWeb = servicoDuplex.CreateChannel()
+            If FabricaUauWeb IsNot Nothing Then FabricaUauWeb.Abort()
+            FabricaUauWeb = servicoDuplex
 
 
             ' An empty string means the channel was created. Errors are rethrown, not returned.
@@ -73,6 +79,8 @@ Public Class WcfAtualizarUauWebClient
 
 
             AtualizadorGermodulos = servicoDuplex.CreateChannel()
+            If FabricaGermodulos IsNot Nothing Then FabricaGermodulos.Abort()
+            FabricaGermodulos = servicoDuplex
 
 
             Return ""
