@@ -67,7 +67,7 @@ Public Class WebApiException
             ' refused, and RestSharp's own error texts are used instead.
             Select Case response.ResponseStatus
                 Case Global.RestSharp.ResponseStatus.Completed
-                    Formats = ResponseHandler.GetResponseHandlerFormatAPI(response.Content)
+                    Formats = If(ResponseHandler.GetResponseHandlerFormatAPI(response.Content), ResponseHandler.GetResponseHandlerDefault(response.StatusDescription))
                 Case Else
                     Formats = ResponseHandler.GetResponseHandlerDefault(response.ErrorMessage, If(response.ErrorException IsNot Nothing, response.ErrorException.Message, ""))
             End Select
