@@ -354,9 +354,8 @@ Namespace wsAtendimento
                 Me.AddJsonBody(argRequest)
 
                 response = req.Execute(Me)
-                ' A non-OK status with an empty body passes silently. An exception is raised only
-                ' when the status is not OK and the service also sent content.
-                If response.StatusCode <> Net.HttpStatusCode.OK AndAlso Not String.IsNullOrEmpty(response.Content) Then
+                ' Any status other than OK raises an exception, even when the body is empty.
+                If response.StatusCode <> Net.HttpStatusCode.OK Then
                     Throw WebApiException.CriarException(response)
                 End If
 
@@ -383,9 +382,8 @@ Namespace wsAtendimento
                 Me.AddJsonBody(argRequest)
 
                 response = req.Execute(Me)
-                ' As in GravarAtendimentoAuto, a non-OK response with no content is treated as
-                ' success.
-                If response.StatusCode <> Net.HttpStatusCode.OK AndAlso Not String.IsNullOrEmpty(response.Content) Then
+                ' As in GravarAtendimentoAuto, any non-OK response raises an exception.
+                If response.StatusCode <> Net.HttpStatusCode.OK Then
                     Throw WebApiException.CriarException(response)
                 End If
 
@@ -541,8 +539,8 @@ Namespace wsAtendimento
                 Me.AddJsonBody(argRequest)
 
                 response = req.Execute(Me)
-                ' A non-OK response with an empty body does not throw.
-                If response.StatusCode <> Net.HttpStatusCode.OK AndAlso Not String.IsNullOrEmpty(response.Content) Then
+                ' A non-OK response throws, even with an empty body.
+                If response.StatusCode <> Net.HttpStatusCode.OK Then
                     Throw WebApiException.CriarException(response)
                 End If
 
@@ -552,7 +550,7 @@ Namespace wsAtendimento
         End Sub
 
         ''' <summary>
-        ''' A Sub like GravarAtendimentoAuto, but stricter about failure.
+        ''' A Sub like GravarAtendimentoAuto, with the same handling of failure.
         ''' </summary>
         Public Sub GravarAvaliacaoAtendimento(numAtend As String, avaliacao As String, descricao As String, acao As AcaoRegistro)
             Dim response As RestResponse = Nothing
@@ -567,7 +565,7 @@ Namespace wsAtendimento
                 Me.AddJsonBody(argRequest)
 
                 response = req.Execute(Me)
-                ' Unlike the other Subs in this class, any status other than OK throws, even when
+                ' As in the other Subs in this class, any status other than OK throws, even when
                 ' the response body is empty.
                 If response.StatusCode <> Net.HttpStatusCode.OK Then
                     Throw WebApiException.CriarException(response)
