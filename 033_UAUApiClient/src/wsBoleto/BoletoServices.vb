@@ -336,10 +336,9 @@ Public Class BoletoServices
             Me.AddJsonBody(request)
 
             response = Me.req.Execute(Me)
-            ' This call raises an error only when the status is not 200 and a body came back. A
-            ' non-200 reply with an empty body returns silently, and success returns nothing to
-            ' check.
-            If response.StatusCode <> HttpStatusCode.OK AndAlso Not String.IsNullOrEmpty(response.Content) Then
+            ' This call raises an error whenever the status is not 200, with or without a body,
+            ' and success returns nothing to check.
+            If response.StatusCode <> HttpStatusCode.OK Then
                 Throw WebApiException.CriarException(response)
             End If
         Catch ex As Exception
