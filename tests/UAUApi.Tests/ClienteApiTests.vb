@@ -134,6 +134,17 @@ Public Class ClienteApiTests
         Assert.Equal("150.25 L86180", api.Executar("SELECT CAST(ValDoc_Bol AS varchar) + ' ' + LinhaDigitavel_Bol FROM Boleto WHERE SeuNum_Bol = 86180 AND Banco_Bol = 30180"))
     End Sub
 
+    ''' <summary>The cargo of slips asked through the client comes back as the XML the route sends, with a slip deleted since the date asked; none after it.</summary>
+    <Fact>
+    Public Sub CargaDeBoletosOfflineChegaPeloCliente()
+        api.Executar("INSERT INTO RecebAutoConfirmado (SeuNum_Rea, Banco_Rea, NumParcPrc_Rea, TipoPrc_Rea, NumParcGerPrc_Rea, Empresa_Rea, ObraPrc_Rea, NumVendPrc_Rea, NumBol_Rea, OcorrenciaExclusao_Rea, DataExclusao_Rea) " &
+            "VALUES (86230, 30230, 1, 'P', 1, 30230, 'B4230', 86230, 1, 1, '2097-06-02')")
+        Dim boletos = Function() api.ClienteDaBiblioteca(Function(uri, token) New Global.UAUApi.Client.wsBoletoOffline.wsBoletoOffline(uri, token))
+
+        Assert.Equal("86230", boletos().ObtemCargaDeBoletos(#2097-06-01#).SelectSingleNode("BoletoParaExcluir/BoletoParaExcluirXML/SeuNumero").InnerText)
+        Assert.Null(boletos().ObtemCargaDeBoletos(#2097-06-03#))
+    End Sub
+
     ''' <summary>An SPC remittance the route refuses comes back through the client as not done, with the route's reason.</summary>
     <Fact>
     Public Sub RemessaSPCRecusadaVoltaSemSucessoPeloCliente()

@@ -44,7 +44,7 @@ Public Class wsBoletoOffline
             Me.AddJsonBody(request)
             response = Me.req.Execute(Me)
             If response.StatusCode = Net.HttpStatusCode.OK Then
-                Dim retorno = CType(JsonConvert.DeserializeObject(response.Content), XmlElement)
+                Dim retorno = JsonConvert.DeserializeXmlNode(response.Content)?.DocumentElement
                 Return retorno
             Else
                 Throw WebApiException.CriarException(response)
