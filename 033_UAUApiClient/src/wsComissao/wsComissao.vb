@@ -385,11 +385,10 @@ Namespace wsComissao
                 MyBase.AddJsonBody(objReq)
                 response = req.Execute(Me)
 
-                ' This is looser than the other methods. A failure status is raised only when the
-                ' response has content. A non-200 status with an empty body returns normally, as
-                ' if the save had worked. That includes a request that got no response at all,
-                ' which RestSharp reports with status 0 and empty content.
-                If response.StatusCode <> Net.HttpStatusCode.OK AndAlso Not String.IsNullOrEmpty(response.Content) Then
+                ' As in the other methods, any non-200 status raises, whether or not the response
+                ' has content. That includes a request that got no response at all, which RestSharp
+                ' reports with status 0 and empty content.
+                If response.StatusCode <> Net.HttpStatusCode.OK Then
                     Throw WebApiException.CriarException(response)
                 End If
 
