@@ -121,7 +121,7 @@ Partial Public Class GerParametrizacoesGrupo
                     ' order and requisition items are re-evaluated with the group's current pair
                     ' of values.
                     ExcluirConfirmacaoItem(obrasInfo.Empresa_obr, obrasInfo.Cod_obr, configAprovacaoGruposDeObraInfo.GetValueColumn("NumAprovacaoItensPedido_caeo"), configAprovacaoGruposDeObraInfo.GetValueColumn("NumAprovacaoItensExtrapolados_caeo"), True, usuario)
-                    ExcluirConfirmacaoItemReqCompra(obrasInfo.Empresa_obr, obrasInfo.Cod_obr, configAprovacaoGruposDeObraInfo.GetValueColumn("NumAprovacaoRequisicao_caeo"), configAprovacaoGruposDeObraInfo.GetValueColumn("NumAprovacaoItensExtrapolados_caeo"), "True", 0)
+                    ExcluirConfirmacaoItemReqCompra(obrasInfo.Empresa_obr, obrasInfo.Cod_obr, configAprovacaoGruposDeObraInfo.GetValueColumn("NumAprovacaoRequisicao_caeo"), True, configAprovacaoGruposDeObraInfo.GetValueColumn("NumAprovacaoItensExtrapolados_caeo"), 0)
                 End If
 
                 ' 5-UAU_Suprimentos cboNumAprov_PedidoPreco
