@@ -109,7 +109,7 @@ Partial Public Class GerParametrizacoesGrupo
                         ExcluirConfirmacaoItem(empInfo.Codigo_emp, "", configAprovacaoGrupoDeEmpresaInfo.GetValueColumn("NumAprovacaoItensPedido_caep"), configAprovacaoGrupoDeEmpresaInfo.GetValueColumn("NumAprovacaoItensExtrapolados_caep"), True, usuarioAlteracao)
                         ' Purchase-requisition confirmations also depend on the extrapolated
                         ' limit, so they are cleared when that limit changes.
-                        ExcluirConfirmacaoItemReqCompra(empInfo.Codigo_emp, "", configAprovacaoGrupoDeEmpresaInfo.GetValueColumn("NumAprovacaoRequisicao_caep"), configAprovacaoGrupoDeEmpresaInfo.GetValueColumn("NumAprovacaoItensExtrapolados_caep"), True, 0)
+                        ExcluirConfirmacaoItemReqCompra(empInfo.Codigo_emp, "", configAprovacaoGrupoDeEmpresaInfo.GetValueColumn("NumAprovacaoRequisicao_caep"), True, configAprovacaoGrupoDeEmpresaInfo.GetValueColumn("NumAprovacaoItensExtrapolados_caep"), 0)
 
                         gerConfigUau.GravarConfigEmpresas(CShort(empInfo.Codigo_emp), 0, 0, "waprovacaopedidoextrapolado", novoValorConfig)
                     End If
