@@ -158,6 +158,8 @@ Partial Public Class GerParametrizacoesGrupo
                     End If
 
                     ExcluirConfirmacaoItemReqCompra(obrasInfo.Empresa_obr, obrasInfo.Cod_obr, configAprovacaoGruposDeObraInfo.GetValueColumn("NumAprovacaoFatDireto_caeo"), False, "", 2)
+
+                    gerAprovacao.ExcluirAprovacaoNaoConcluida(EnTipoAprovacao.FaturamentoDireto, obrasInfo.Empresa_obr, obrasInfo.Cod_obr)
                 End If
 
                 ' 3-UAU_Suprimentos NumAprov_FechaCompra
