@@ -44,7 +44,7 @@ Partial Public Class GerParametrizacoesGrupo
             ' RetencaoEmProcessoPor_cfge drives two exclusive flags. A value of 1 sets this key to
             ' 1 and the next key to 0, and 2 does the reverse. Any other value, such as 0, writes
             ' 0 to both.
-            gerConfigUau.GravarConfigEmpresas(empresa, 0, 0, "WChkAddImpostosVinculadoProc ", If(configFinanceiroGrupoDeEmpresa.RetencaoEmProcessoPor_cfge = 1, 1, 0), False)
+            gerConfigUau.GravarConfigEmpresas(empresa, 0, 0, "WChkAddImpostosVinculadoProc", If(configFinanceiroGrupoDeEmpresa.RetencaoEmProcessoPor_cfge = 1, 1, 0), False)
             gerConfigUau.GravarConfigEmpresas(empresa, 0, 0, "WChkGerarRetencaoNFnoProcesso", If(configFinanceiroGrupoDeEmpresa.RetencaoEmProcessoPor_cfge = 2, 1, 0), False)
         Catch ex As Exception
             ' A bare Throw rethrows the exception with its original stack trace.
