@@ -314,26 +314,27 @@ Partial Public Class GerFechamentoMes
                 siAprovado = False
                 contador = contador + 1
 
+                ' When the month changes and a month was already seen, the text gathered so far
+                ' is raised and logged under the previous month before this service is added.
+                If mesAtual <> serv.MesVo_sf And mesAtual <> Nothing Then
+                    _EventosAcoesValue.onExecutarAcao(strModelo & strMensagem & "Realize os acompanhamentos dos serviços e tente realizar o fechamento do mês novamente.")
+                    AddLogFechamentoAutomatico(dadosObra, mesAtual, TipoSeveridade.Critico, strModelo & strMensagem & "Realize os acompanhamentos dos serviços e tente realizar o fechamento do mês novamente.", TipoLog.Bloqueio, False)
+                    strMensagem = ""
+                End If
+
                 strMensagem = strMensagem & "Serviço : " & serv.Comp_sf & " - " & If(_DicDescComposicoes.ContainsKey(serv.Comp_sf), _DicDescComposicoes(serv.Comp_sf), String.Empty) & vbNewLine & _
                                             "Item PL : " & serv.Item_sf & vbNewLine & _
                                             "Produto : " & serv.Prod_sf & vbNewLine & _
                                             "Contrato: " & serv.Contrato_sf & vbNewLine & vbNewLine
 
-                ' Services are walked in MesVo_sf order, so a change of month closes a block.
-                ' Nothing for a DateTime is DateTime.MinValue, so the mesAtual <> Nothing test
-                ' keeps the first service from closing a block, and the last service always closes
-                ' one. Each block is logged under mesAtual, which still holds the previous
-                ' service's month.
-                If (mesAtual <> serv.MesVo_sf And mesAtual <> Nothing) OrElse contador = listServico.Count Then
-
-                    ' With a single service mesAtual is still DateTime.MinValue here, so the
-                    ' service's own month is taken for the log date.
-                    If mesAtual = Nothing Then mesAtual = serv.MesVo_sf
+                ' Services are walked in MesVo_sf order. The last service closes the last
+                ' block, which is logged under its own month.
+                If contador = listServico.Count Then
 
                     ' Each month's block is raised to the caller and then logged as a blocking
                     ' entry with the same text.
                     _EventosAcoesValue.onExecutarAcao(strModelo & strMensagem & "Realize os acompanhamentos dos serviços e tente realizar o fechamento do mês novamente.")
-                    AddLogFechamentoAutomatico(dadosObra, mesAtual, TipoSeveridade.Critico, strModelo & strMensagem & "Realize os acompanhamentos dos serviços e tente realizar o fechamento do mês novamente.", TipoLog.Bloqueio, False)
+                    AddLogFechamentoAutomatico(dadosObra, serv.MesVo_sf, TipoSeveridade.Critico, strModelo & strMensagem & "Realize os acompanhamentos dos serviços e tente realizar o fechamento do mês novamente.", TipoLog.Bloqueio, False)
                     strMensagem = ""
                 End If
 
