@@ -28,7 +28,7 @@ Partial Public Class GerPlanejamentoObra
 
             rs = repCntDesembolso.LoadSqlRecordset(sqlValidacao, Nothing, CommandTypeEnum.adCmdStoredProc)
 
-            If rs Is Nothing Or rs.EOF Then
+            If rs Is Nothing OrElse rs.EOF Then
                 Return retorno
             End If
 
@@ -87,7 +87,7 @@ Partial Public Class GerPlanejamentoObra
             '' transações simultaneas
             repCntDesembolso.ExecuteSql(LimparTabelasTemporarias, Nothing, CommandTypeEnum.adCmdText, 0)
 
-            If rs Is Nothing Or rs.EOF Then
+            If rs Is Nothing OrElse rs.EOF Then
                 Return retorno
             End If
 
