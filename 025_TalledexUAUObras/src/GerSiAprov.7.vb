@@ -262,13 +262,13 @@ Partial Public Class GerSiAprov
                     strSql = " UPDATE ItemProcSi SET Porc_itsi = " & Str(vPorcSi) & " , PorcItem_itsi = " & Str(vPorcItem) &
                                         " WHERE Empresa_itsi = " & .DefaultView.Fields("Empresa_itsi").Value &
                                         "    AND NumProc_itsi = " & .DefaultView.Fields("NumProc_itsi").Value &
-                                        "    AND Obra_itsi = '" & .DefaultView.Fields("Obra_itsi").Value & "'" &
-                                      "    AND InsumoProc_itsi = '" & .DefaultView.Fields("InsumoProc_itsi").Value & "'" &
-                                      "    AND Item_itsi = '" & .DefaultView.Fields("Item_itsi").Value & "'" &
+                                        "    AND Obra_itsi = '" & Replace(CStr(.DefaultView.Fields("Obra_itsi").Value), "'", "''") & "'" &
+                                      "    AND InsumoProc_itsi = '" & Replace(CStr(.DefaultView.Fields("InsumoProc_itsi").Value), "'", "''") & "'" &
+                                      "    AND Item_itsi = '" & Replace(CStr(.DefaultView.Fields("Item_itsi").Value), "'", "''") & "'" &
                                       "    AND Prod_itsi = " & .DefaultView.Fields("Prod_itsi").Value &
                                       "    AND Contrato_itsi = " & .DefaultView.Fields("Contrato_itsi").Value &
-                                      "    AND Comp_itsi = '" & .DefaultView.Fields("Comp_itsi").Value & "'" &
-                                      "    AND InsumoPL_itsi = '" & .DefaultView.Fields("InsumoPL_itsi").Value & "'" &
+                                      "    AND Comp_itsi = '" & Replace(CStr(.DefaultView.Fields("Comp_itsi").Value), "'", "''") & "'" &
+                                      "    AND InsumoPL_itsi = '" & Replace(CStr(.DefaultView.Fields("InsumoPL_itsi").Value), "'", "''") & "'" &
                                       "    AND PLMes_itsi = '" & Format(.DefaultView.Fields("PLMes_itsi").Value, "MM/dd/yyyy") & "'"
 
                     ' Each UPDATE is only queued here. Nothing is written until every row has
