@@ -467,9 +467,9 @@ Partial Public Class GeracaoComposicaoReal
     Private Function RetornarTotalInsumosFolha(empresa As Short, obra As String, insumo As String, mes As Date) As Double
         Try
 
-            ' Reads VlPagar from the current row only, so the query must return its total on that
+            ' Reads TotalSI from the current row only, so the query must return its total on that
             ' row.
-            Return cmd.LoadSqlRecordset(Me.MontarSQLParaTotalInsumosFolha(empresa, obra, insumo, mes)).Fields("VlPagar").Value
+            Return cmd.LoadSqlRecordset(Me.MontarSQLParaTotalInsumosFolha(empresa, obra, insumo, mes)).Fields("TotalSI").Value
 
         Catch ex As Exception
 
