@@ -34,7 +34,7 @@ Partial Public Class ImportacaoListaPrecoReferencia
 
                 itempreFornInfo.CodIns_ilprf = Trim(enr("CodigoItem"))
                 itempreFornInfo.UsrAlt_ilprf = usuario
-                itempreFornInfo.Data_ilprf = CDate(Format(Now, "dd/MM/yyyy hh:mm:ss"))
+                itempreFornInfo.Data_ilprf = CDate(Format(Now, "dd/MM/yyyy HH:mm:ss"))
                 itempreFornInfo.DataCot_ilprf = DateTime.Now
                 itempreFornInfo.Preco_ilprf = Trim(enr("Preco"))
 
