@@ -281,6 +281,7 @@ Partial Public Class TransferenciaCustoPedidos
 
                     If posItemPedSi <> -1 Then
                         listaItemPedSiInfo(posItemPedSi).Qtde_pedsi = MetodosGerais.Dec(listaItemPedSiInfo(posItemPedSi).Qtde_pedsi) + MetodosGerais.Dec(itPdSI.Qtde_pedsi)
+                        comandos.AdicionarComando(String.Format(" DELETE ITEMPEDSI WHERE Num_PedSi = {0}  ", itPdSI.Num_PedSi))
                     Else
                         'Adicionar item pendente de cotação
                         itemPedSiInfo = New ItemPedSIInfo
