@@ -41,7 +41,7 @@ Partial Public Class ProjecaoSI
                     ' parameters.
                     Mensagem2 = ""
 
-                    If (String.IsNullOrEmpty(.Fields.Item("CatIns_ins").Value)) Then
+                    If (String.IsNullOrEmpty(.Fields.Item("CatIns_ins").Value & "")) Then
                         Retorno2.Sucesso = False
                         Mensagem2 = Mensagem2 & " * a categoria do insumo." & vbNewLine
                     End If
@@ -66,24 +66,24 @@ Partial Public Class ProjecaoSI
                         Mensagem2 = Mensagem2 & " * o número de compras." & vbNewLine
                     End If
 
-                    If String.IsNullOrEmpty(.Fields.Item("TCompra_insM").Value) Then
+                    If String.IsNullOrEmpty(.Fields.Item("TCompra_insM").Value & "") Then
                         Retorno2.Sucesso = False
                         Mensagem2 = Mensagem2 & " * o tipo de vencimento para a frequência de compra." & vbNewLine
                     End If
 
-                    If String.IsNullOrEmpty(.Fields.Item("TVenc_insM").Value) Then
+                    If String.IsNullOrEmpty(.Fields.Item("TVenc_insM").Value & "") Then
                         Retorno2.Sucesso = False
                         Mensagem2 = Mensagem2 & " * o tipo de vencimento para o pagamento." & vbNewLine
                     End If
 
-                    If String.IsNullOrEmpty(.Fields.Item("IntExt_ins").Value) Then
+                    If String.IsNullOrEmpty(.Fields.Item("IntExt_ins").Value & "") Then
                         Retorno2.Sucesso = False
                         Mensagem2 = Mensagem2 & " * se o insumo é interno ou externo." & vbNewLine
                     End If
 
                     ' An internal material also needs the receiving site, product and contract; a
                     ' zero product or contract counts as missing.
-                    If (.Fields.Item("IntExt_ins").Value = "I") And (String.IsNullOrEmpty(.Fields.Item("ObraTransF_Ins").Value) Or .Fields.Item("ProdTransF_Ins").Value = 0 Or .Fields.Item("ContratoTransF_Ins").Value = 0) Then
+                    If (.Fields.Item("IntExt_ins").Value & "" = "I") And (String.IsNullOrEmpty(.Fields.Item("ObraTransF_Ins").Value & "") Or MetodosGerais.Dbl(.Fields.Item("ProdTransF_Ins").Value) = 0 Or MetodosGerais.Dbl(.Fields.Item("ContratoTransF_Ins").Value) = 0) Then
                         Retorno2.Sucesso = False
                         Mensagem2 = Mensagem2 & " * os dados da obra recebedora da VP Interna." & vbNewLine
                     End If
@@ -93,7 +93,7 @@ Partial Public Class ProjecaoSI
                         Mensagem2 = Mensagem2 & " * o número de pagamentos." & vbNewLine
                     End If
 
-                    If (.Fields.Item("Tipo_ins").Value = Nothing Or .Fields.Item("Tipo_ins").Value <= 0) Then
+                    If (MetodosGerais.Dbl(.Fields.Item("Tipo_ins").Value) <= 0) Then
                         Retorno2.Sucesso = False
                         Mensagem2 = Mensagem2 & " * o grupo do insumo." & vbNewLine
                     End If
