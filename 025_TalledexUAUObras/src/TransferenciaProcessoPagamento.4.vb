@@ -132,6 +132,7 @@ Partial Public Class TransferenciaProcessoPagamento
     Private Function AtualizarNumControl(empresa As Int16, obraDestino As String) As String
         Dim obterUltNum As New System.Text.StringBuilder
         Try
+            obraDestino = If(obraDestino, "").Replace("'", "''")
             '-- Atualiza numcontrol dados do processo
             obterUltNum.AppendLine($"IF ( SELECT COUNT(1) AS cont
                                     FROM NumControl
@@ -261,6 +262,8 @@ Partial Public Class TransferenciaProcessoPagamento
 
     Private Function MontarInsertAcrescDescProc(empresa As Int16, processoOrigem As Integer, obraOrigem As String, processoDestino As Integer, obraDestino As String) As String
         Try
+            obraOrigem = If(obraOrigem, "").Replace("'", "''")
+            obraDestino = If(obraDestino, "").Replace("'", "''")
             Return $"INSERT INTO AcrescDesc_Proc 
                            (Empresa_acd, Numero_acd, NumProc_acd, NumParc_acd,
                             Obra_acd, Tipo_acd, Modo_acd, Descricao_acd,
@@ -288,6 +291,8 @@ Partial Public Class TransferenciaProcessoPagamento
 
     Private Function MontarUpdateCheqEmissao(empresa As Int16, processoOrigem As Integer, obraOrigem As String, processoDestino As Integer, obraDestino As String) As String
         Try
+            obraOrigem = If(obraOrigem, "").Replace("'", "''")
+            obraDestino = If(obraDestino, "").Replace("'", "''")
             Return $"UPDATE CheqEmissao 
                        SET NumProc_Chq = {processoDestino}
                           ,Obra_Chq = '{obraDestino}'
@@ -301,6 +306,8 @@ Partial Public Class TransferenciaProcessoPagamento
 
     Private Function MontarUpdateCheqContab(empresa As Int16, processoOrigem As Integer, obraOrigem As String, processoDestino As Integer, obraDestino As String) As String
         Try
+            obraOrigem = If(obraOrigem, "").Replace("'", "''")
+            obraDestino = If(obraDestino, "").Replace("'", "''")
             Return $"UPDATE CheqContab 
                        SET NumProc_Cch = {processoDestino}
                           ,Obra_Cch = '{obraDestino}'
@@ -314,6 +321,8 @@ Partial Public Class TransferenciaProcessoPagamento
 
     Private Function MontarUpdateResumoFiscal(empresa As Int16, processoOrigem As Integer, obraOrigem As String, processoDestino As Integer, obraDestino As String) As String
         Try
+            obraOrigem = If(obraOrigem, "").Replace("'", "''")
+            obraDestino = If(obraDestino, "").Replace("'", "''")
             Return $"UPDATE ResumoFiscal 
                        SET ObraProc_Ref = '{obraDestino}'
                           ,ObraOrig_Ref =  '{obraDestino}'
@@ -328,6 +337,8 @@ Partial Public Class TransferenciaProcessoPagamento
 
     Private Function MontarInsertAcrescDescProcVinculado(empresa As Int16, processoOrigem As Integer, obraOrigem As String, processoDestino As Integer, obraDestino As String, processoVincOrigem As Integer, processoVincDestino As Integer) As String
         Try
+            obraOrigem = If(obraOrigem, "").Replace("'", "''")
+            obraDestino = If(obraDestino, "").Replace("'", "''")
             Return $"INSERT INTO AcrescDesc_Proc 
                          (Empresa_acd, Numero_acd, NumProc_acd, NumParc_acd,
                             Obra_acd, Tipo_acd, Modo_acd, Descricao_acd,
@@ -355,6 +366,8 @@ Partial Public Class TransferenciaProcessoPagamento
 
     Private Function MontarInsertRelAdmObraProcVinc(empresa As Int16, processoOrigem As Integer, obraOrigem As String, processoDestino As Integer, obraDestino As String) As String
         Try
+            obraOrigem = If(obraOrigem, "").Replace("'", "''")
+            obraDestino = If(obraDestino, "").Replace("'", "''")
             Return $"INSERT INTO RelAdmObraProcVinc
                         (Empresa_RelProcVinc, ObraProc_RelProcVinc,
                          NumProc_RelProcVinc, NumParc_RelProcVinc,
@@ -437,6 +450,8 @@ Partial Public Class TransferenciaProcessoPagamento
     Private Function MontaInsertComentarioProcVinc(empresa As Int16, chaveOrigem As String, chaveDestino As String, obraOrigem As String,
                                             procPaiOrigem As Integer, obraDestino As String, procPaiDestino As Integer) As String
         Try
+            obraOrigem = If(obraOrigem, "").Replace("'", "''")
+            obraDestino = If(obraDestino, "").Replace("'", "''")
             Return $"INSERT
                     INTO Comentario
                       (
@@ -470,6 +485,8 @@ Partial Public Class TransferenciaProcessoPagamento
 
     Private Function MontarInsertRelAdmObraProc(empresa As Int16, processoOrigem As Integer, obraOrigem As String, processoDestino As Integer, obraDestino As String) As String
         Try
+            obraOrigem = If(obraOrigem, "").Replace("'", "''")
+            obraDestino = If(obraDestino, "").Replace("'", "''")
             Return $"INSERT INTO RelAdmObraProc
                               (Empresa_RelProc, ObraProc_RelProc, NumProc_RelProc,
                                NumParc_RelProc, NumNfe_RelProc, ObraRelAdm_RelProc,
@@ -488,6 +505,8 @@ Partial Public Class TransferenciaProcessoPagamento
 
     Private Function MontarInsertNotfiscProc(empresa As Int16, processoOrigem As Integer, obraOrigem As String, processoDestino As Integer, obraDestino As String) As String
         Try
+            obraOrigem = If(obraOrigem, "").Replace("'", "''")
+            obraDestino = If(obraDestino, "").Replace("'", "''")
             Return $"INSERT INTO Notfisc_Proc
                          (Empresa_proc, Num_Proc, NumParc_Proc, Obra_Proc, NumNfe_Proc, PorcentParcela_proc)
                         SELECT np.Empresa_proc, {processoDestino}, np.NumParc_Proc, '{obraDestino}', np.NumNfe_Proc, np.PorcentParcela_proc
