@@ -86,11 +86,12 @@ Namespace Utilitarios.Validacao
                 Return v
             Catch
                 ' Only enum failures raise an error. Any other failed conversion, including
-                ' Nothing into a value type, returns the default. Nullable enums are not enums
-                ' here, so they get Nothing.
-                If T.IsEnum Then
+                ' Nothing into a value type, returns the default. A nullable enum is parsed as
+                ' its underlying enum.
+                Dim enumType As Type = If(Nullable.GetUnderlyingType(T), T)
+                If enumType.IsEnum AndAlso value IsNot Nothing Then
                     Try
-                        Return [Enum].Parse(T, value)
+                        Return [Enum].Parse(enumType, value)
                     Catch
                         Throw New Exception($"O valor [{value}] vindo do banco de dados para o campo [{nameColumn}], não é equivalente a uma conversão implicita para o enumerador.")
                     End Try
