@@ -2059,9 +2059,10 @@ Public Class MetodosGerais
             Return result
         Catch ex As Exception
             'Verifica se tem ENUM equivalente
-            If T.IsEnum Then
+            Dim enumType As Type = If(Nullable.GetUnderlyingType(T), T)
+            If enumType.IsEnum AndAlso value IsNot Nothing Then
                 Try
-                    Return [Enum].Parse(T, value)
+                    Return [Enum].Parse(enumType, value)
                 Catch exEnum As Exception
                     Throw New Exception($"O valor [{value}] vindo do banco de dados para o campo [{nameColumn}], não é equivalente a uma conversão implicita para o enumerador.")
                 End Try
