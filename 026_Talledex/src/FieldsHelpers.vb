@@ -28,8 +28,9 @@ Public Module FieldsHelpers
 
             'Por valor sempre tem dominio tratar usando os valores do codigo tabelado.
             If parametroOrigem.UsaValues AndAlso valor IsNot Nothing Then
-                ' CInt requires a numeric, Boolean or enum value here. Any other value throws.
-                valor = parametroOrigem.GetDescriptionValues(CInt(valor))
+                ' Convert.ToInt32 requires a numeric, Boolean (True is 1) or enum value here. Any
+                ' other value throws.
+                valor = parametroOrigem.GetDescriptionValues(Convert.ToInt32(valor))
             End If
 
             '(E)Informacao do banco (O)Objeto
