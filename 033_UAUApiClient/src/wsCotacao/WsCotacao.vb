@@ -778,9 +778,8 @@ ByVal bytTipoCot As [Byte], ByVal dblQtdeDig As [Double]) As Boolean
 
             AddJsonBody(requestParams)
             response = req.Execute(Me)
-            ' An error is raised only when the status is not OK and the body has text. A non-OK
-            ' reply with an empty body returns normally from this Sub.
-            If response.StatusCode <> HttpStatusCode.OK AndAlso Not String.IsNullOrEmpty(response.Content) Then
+            ' Any status other than 200 raises, even when the body is empty.
+            If response.StatusCode <> HttpStatusCode.OK Then
                 Throw WebApiException.CriarException(response)
             End If
 
@@ -1138,8 +1137,7 @@ ByVal bytTipoCot As [Byte], ByVal dblQtdeDig As [Double]) As Boolean
     End Function
 
     ''' <summary>
-    ''' Same error rule as the other Subs here: a non-OK status raises an error only when the body
-    ''' is not empty.
+    ''' Same error rule as the other Subs here: any non-OK status raises an error.
     ''' </summary>
     Public Overloads Sub AtualizaItemEntrega(ByVal intEmpresa As Integer, ByVal strCodIns As [String], ByVal intCotacao As Integer, ByVal bytCondPagto As [Byte], ByVal intForn As Integer, ByVal intNumEnt As Integer, ByVal dblQtde As [Double])
 
@@ -1164,9 +1162,8 @@ ByVal bytTipoCot As [Byte], ByVal dblQtdeDig As [Double]) As Boolean
 
             AddJsonBody(requestParams)
             response = req.Execute(Me)
-            ' A non-OK status with an empty body is not raised here, so this Sub returns normally
-            ' in that case.
-            If response.StatusCode <> HttpStatusCode.OK AndAlso Not String.IsNullOrEmpty(response.Content) Then
+            ' Any status other than 200 raises, even when the body is empty.
+            If response.StatusCode <> HttpStatusCode.OK Then
                 Throw WebApiException.CriarException(response)
             End If
 
@@ -1203,8 +1200,8 @@ ByVal bytTipoCot As [Byte], ByVal dblQtdeDig As [Double]) As Boolean
 
             AddJsonBody(requestParams)
             response = req.Execute(Me)
-            ' As above, an error is raised only when the status is not OK and the body has text.
-            If response.StatusCode <> HttpStatusCode.OK AndAlso Not String.IsNullOrEmpty(response.Content) Then
+            ' Any status other than 200 raises, even when the body is empty.
+            If response.StatusCode <> HttpStatusCode.OK Then
                 Throw WebApiException.CriarException(response)
             End If
 
