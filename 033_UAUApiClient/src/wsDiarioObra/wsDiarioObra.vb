@@ -197,9 +197,8 @@ Namespace wsDiarioObra
                 response = req.Execute(Me)
 
 
-                ' A non-200 response with an empty body is ignored, and the method returns as if
-                ' it had succeeded. Only a non-200 response that carries content throws.
-                If response.StatusCode <> Net.HttpStatusCode.OK AndAlso Not String.IsNullOrEmpty(response.Content) Then
+                ' Any status other than 200 raises, even when the body is empty.
+                If response.StatusCode <> Net.HttpStatusCode.OK Then
                     Throw WebApiException.CriarException(response)
                 End If
             Catch ex As Exception
