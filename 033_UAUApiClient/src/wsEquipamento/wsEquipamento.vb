@@ -282,9 +282,8 @@ Public Class wsEquipamento
 
             AddJsonBody(request)
             response = CType(req.Execute(Me), RestResponse)
-            ' A non-OK status with an empty body does not throw here, so the call returns as if it
-            ' had succeeded. Only a non-OK status that carries a body raises the service's error.
-            If response.StatusCode <> HttpStatusCode.OK AndAlso Not String.IsNullOrEmpty(response.Content) Then
+            ' Any status other than 200 raises, even when the body is empty.
+            If response.StatusCode <> HttpStatusCode.OK Then
                 Throw WebApiException.CriarException(response)
             End If
         Catch ex As Exception
@@ -326,9 +325,8 @@ Public Class wsEquipamento
 
             AddJsonBody(request)
             response = CType(req.Execute(Me), RestResponse)
-            ' As in the fuel-type link method, a non-OK status with an empty body is not raised.
-            ' Callers get no signal that the link was not removed in that case.
-            If response.StatusCode <> HttpStatusCode.OK AndAlso Not String.IsNullOrEmpty(response.Content) Then
+            ' Any status other than 200 raises, even when the body is empty.
+            If response.StatusCode <> HttpStatusCode.OK Then
                 Throw WebApiException.CriarException(response)
             End If
         Catch ex As Exception
