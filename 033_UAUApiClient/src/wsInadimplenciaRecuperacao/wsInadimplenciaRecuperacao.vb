@@ -42,11 +42,8 @@ Namespace wsInadimplenciaRecuperacao
                 ' Execute receives Me, so it uses the Resource and the body that were set just
                 ' above.
                 response = req.Execute(Me)
-                ' A non-OK status with an empty body is not treated as an error, and the Sub
-                ' simply returns. Only a non-OK status that carries content becomes a
-                ' WebApiException. Callers therefore cannot rely on the absence of an exception as
-                ' proof that the stage was saved.
-                If response.StatusCode <> HttpStatusCode.OK AndAlso Not String.IsNullOrEmpty(response.Content) Then
+                ' Any status other than 200 raises, even when the body is empty.
+                If response.StatusCode <> HttpStatusCode.OK Then
                     Throw WebApiException.CriarException(response)
                 End If
             Catch ex As Exception
@@ -57,7 +54,7 @@ Namespace wsInadimplenciaRecuperacao
         End Sub
 
         ''' <summary>
-        ''' Deletes a stage by number. Unlike the Sub methods, any non-OK status throws here, even
+        ''' Deletes a stage by number. As in the Sub methods, any non-OK status throws here, even
         ''' when the body is empty. On success, the body is parsed into TipoExcluirEtapa.
         ''' </summary>
         Public Function ExcluirEtapa(NumeroEtapa As Integer) As TipoExcluirEtapa
@@ -134,7 +131,7 @@ Namespace wsInadimplenciaRecuperacao
 
         ''' <summary>
         ''' Saves a note for a stage, keyed by numeroObs and numeroEtapa. The error rule is the same
-        ''' as GravarEtapa: a non-OK status with an empty body is not raised.
+        ''' as GravarEtapa: any non-OK status raises.
         ''' </summary>
         Public Sub GravarObservacaoEtapa(numeroObs As Integer, numeroEtapa As Integer, obsEtapa As String, dataCadastro As DateTime)
             Dim response As RestResponse = Nothing
@@ -149,9 +146,8 @@ Namespace wsInadimplenciaRecuperacao
                 }
                 AddJsonBody(request)
                 response = req.Execute(Me)
-                ' Same rule as in GravarEtapa: a non-OK status raises only when the body is
-                ' non-empty.
-                If response.StatusCode <> HttpStatusCode.OK AndAlso Not String.IsNullOrEmpty(response.Content) Then
+                ' Any status other than 200 raises, even when the body is empty.
+                If response.StatusCode <> HttpStatusCode.OK Then
                     Throw WebApiException.CriarException(response)
                 End If
             Catch ex As Exception
@@ -328,9 +324,8 @@ Namespace wsInadimplenciaRecuperacao
                 }
                 AddJsonBody(request)
                 response = req.Execute(Me)
-                ' A non-OK status with an empty body returns silently, so a rejected status change
-                ' can go unnoticed by the caller.
-                If response.StatusCode <> HttpStatusCode.OK AndAlso Not String.IsNullOrEmpty(response.Content) Then
+                ' Any status other than 200 raises, even when the body is empty.
+                If response.StatusCode <> HttpStatusCode.OK Then
                     Throw WebApiException.CriarException(response)
                 End If
             Catch ex As Exception
@@ -622,8 +617,7 @@ Namespace wsInadimplenciaRecuperacao
 
 
         ''' <summary>
-        ''' Concludes the active stage of the case. Like the other Subs, a non-OK status with an
-        ''' empty body does not raise.
+        ''' Concludes the active stage of the case. Like the other Subs, any non-OK status raises.
         ''' </summary>
         Public Sub ConcluirEtapaAtiva(codigoRecup As Integer)
             Dim response As RestResponse = Nothing
@@ -635,7 +629,7 @@ Namespace wsInadimplenciaRecuperacao
                 }
                 AddJsonBody(request)
                 response = req.Execute(Me)
-                If response.StatusCode <> HttpStatusCode.OK AndAlso Not String.IsNullOrEmpty(response.Content) Then
+                If response.StatusCode <> HttpStatusCode.OK Then
                     Throw WebApiException.CriarException(response)
                 End If
             Catch ex As Exception
@@ -661,7 +655,7 @@ Namespace wsInadimplenciaRecuperacao
                 }
                 AddJsonBody(request)
                 response = req.Execute(Me)
-                If response.StatusCode <> HttpStatusCode.OK AndAlso Not String.IsNullOrEmpty(response.Content) Then
+                If response.StatusCode <> HttpStatusCode.OK Then
                     Throw WebApiException.CriarException(response)
                 End If
             Catch ex As Exception
