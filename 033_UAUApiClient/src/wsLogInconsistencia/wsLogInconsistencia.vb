@@ -20,9 +20,8 @@ Namespace wsLogInconsistencia
                 body1.logi = logi
                 MyBase.AddJsonBody(body1)
                 response = req.Execute(Me)
-                ' Only a non-200 reply that carries a body raises an error. A failed call with
-                ' empty content returns silently and looks the same as success to the caller.
-                If response.StatusCode <> HttpStatusCode.OK AndAlso Not String.IsNullOrEmpty(response.Content) Then
+                ' Any status other than 200 raises, even when the body is empty.
+                If response.StatusCode <> HttpStatusCode.OK Then
                     Throw WebApiException.CriarException(response)
                 End If
             Catch ex As Exception
