@@ -870,10 +870,8 @@ Namespace wsPessoas
                 AddJsonBody(Request)
                 response = req.Execute(Me)
 
-                ' Throws only when the status is not 200 and the body has text. A non-200 answer
-                ' with an empty body returns normally, so the caller cannot tell it apart from
-                ' success.
-                If response.StatusCode <> HttpStatusCode.OK AndAlso Not String.IsNullOrEmpty(response.Content) Then
+                ' Any status other than 200 raises, even when the body is empty.
+                If response.StatusCode <> HttpStatusCode.OK Then
                     Throw WebApiException.CriarException(response)
                 End If
 
@@ -897,9 +895,8 @@ Namespace wsPessoas
                 AddJsonBody(Request)
                 response = req.Execute(Me)
 
-                ' Same rule as GravarUsuarioPendenteUauWeb: a non-200 status with an empty body
-                ' does not raise.
-                If response.StatusCode <> HttpStatusCode.OK AndAlso Not String.IsNullOrEmpty(response.Content) Then
+                ' Any status other than 200 raises, even when the body is empty.
+                If response.StatusCode <> HttpStatusCode.OK Then
                     Throw WebApiException.CriarException(response)
                 End If
 
