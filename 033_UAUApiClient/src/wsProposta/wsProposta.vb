@@ -794,9 +794,8 @@ Namespace wsProposta
 
                 AddJsonBody(request)
                 response = req.Execute(Me)
-                ' A failing status raises only when the body has content. A non-OK answer with an
-                ' empty body returns normally, just like a success.
-                If response.StatusCode <> HttpStatusCode.OK AndAlso Not String.IsNullOrEmpty(response.Content) Then
+                ' Any status other than 200 raises, even when the body is empty.
+                If response.StatusCode <> HttpStatusCode.OK Then
                     Throw WebApiException.CriarException(response)
                 End If
             Catch ex As System.Exception
@@ -1241,8 +1240,7 @@ Namespace wsProposta
         End Function
 
         ''' <summary>
-        ''' Failure handling matches ExcluirProposta: a non-OK status with an empty body returns
-        ''' without raising.
+        ''' Failure handling matches ExcluirProposta: any non-OK status raises.
         ''' </summary>
         Public Sub AlterarDatasProposta(ByVal lngNumProp As Integer, ByVal dtDataCadastro As DateTime)
             Dim response As RestResponse = Nothing
@@ -1254,8 +1252,8 @@ Namespace wsProposta
 
                 AddJsonBody(request)
                 response = req.Execute(Me)
-                ' Only a failing answer that carries a body raises here.
-                If response.StatusCode <> HttpStatusCode.OK AndAlso Not String.IsNullOrEmpty(response.Content) Then
+                ' Any status other than 200 raises, even when the body is empty.
+                If response.StatusCode <> HttpStatusCode.OK Then
                     Throw WebApiException.CriarException(response)
                 End If
             Catch ex As System.Exception
