@@ -11,8 +11,8 @@ Namespace wsProspect
 ''' <summary>
 ''' Client for the service's Prospect endpoints. This instance is itself the request object: every
 ''' method sets Resource on it, adds a JSON body when the endpoint takes parameters, and passes Me
-''' to req.Execute. Functions raise WebApiException.CriarException on any status other than 200.
-''' Subs raise it only when the status is not 200 and the body is not empty.
+''' to req.Execute. Functions and Subs raise WebApiException.CriarException on any status other
+''' than 200.
 ''' </summary>
 Public Class Prospect
     Inherits UAUApiServRequest
@@ -152,10 +152,8 @@ Public Class Prospect
 
             response = req.Execute(Me)
 
-            ' A Sub treats any reply as success unless the status is not 200 and the body has
-            ' text. A non-200 status with an empty body therefore returns normally, with nothing
-            ' raised. Every Sub in this class uses this same two-part test.
-            If response.StatusCode <> Net.HttpStatusCode.OK AndAlso Not String.IsNullOrEmpty(response.Content) Then
+            ' Any status other than 200 raises, even when the body is empty.
+            If response.StatusCode <> Net.HttpStatusCode.OK Then
                 Throw WebApiException.CriarException(response)
             End If
 
@@ -353,7 +351,7 @@ Public Class Prospect
             Me.AddJsonBody(request)
 
             response = req.Execute(Me)
-            If response.StatusCode <> Net.HttpStatusCode.OK AndAlso Not String.IsNullOrEmpty(response.Content) Then
+            If response.StatusCode <> Net.HttpStatusCode.OK Then
                 Throw WebApiException.CriarException(response)
             End If
 
@@ -383,7 +381,7 @@ Public Class Prospect
             Me.AddJsonBody(request)
 
             response = req.Execute(Me)
-            If response.StatusCode <> Net.HttpStatusCode.OK AndAlso Not String.IsNullOrEmpty(response.Content) Then
+            If response.StatusCode <> Net.HttpStatusCode.OK Then
                 Throw WebApiException.CriarException(response)
             End If
 
@@ -415,7 +413,7 @@ Public Class Prospect
             Me.AddJsonBody(request)
 
             response = req.Execute(Me)
-            If response.StatusCode <> Net.HttpStatusCode.OK AndAlso Not String.IsNullOrEmpty(response.Content) Then
+            If response.StatusCode <> Net.HttpStatusCode.OK Then
                 Throw WebApiException.CriarException(response)
             End If
 
@@ -448,7 +446,7 @@ Public Class Prospect
             Me.AddJsonBody(request)
 
             response = req.Execute(Me)
-            If response.StatusCode <> Net.HttpStatusCode.OK AndAlso Not String.IsNullOrEmpty(response.Content) Then
+            If response.StatusCode <> Net.HttpStatusCode.OK Then
                 Throw WebApiException.CriarException(response)
             End If
 
@@ -478,7 +476,7 @@ Public Class Prospect
             Me.AddJsonBody(request)
 
             response = req.Execute(Me)
-            If response.StatusCode <> Net.HttpStatusCode.OK AndAlso Not String.IsNullOrEmpty(response.Content) Then
+            If response.StatusCode <> Net.HttpStatusCode.OK Then
                 Throw WebApiException.CriarException(response)
             End If
 
@@ -512,7 +510,7 @@ Public Class Prospect
             Me.AddJsonBody(request)
 
             response = req.Execute(Me)
-            If response.StatusCode <> Net.HttpStatusCode.OK AndAlso Not String.IsNullOrEmpty(response.Content) Then
+            If response.StatusCode <> Net.HttpStatusCode.OK Then
                 Throw WebApiException.CriarException(response)
             End If
 
@@ -573,7 +571,7 @@ Public Class Prospect
             Me.AddJsonBody(request)
             response = req.Execute(Me)
 
-            If response.StatusCode <> Net.HttpStatusCode.OK AndAlso Not String.IsNullOrEmpty(response.Content) Then
+            If response.StatusCode <> Net.HttpStatusCode.OK Then
                 Throw WebApiException.CriarException(response)
             End If
 
@@ -1509,7 +1507,7 @@ Public Class Prospect
 
             response = req.Execute(Me)
 
-            If response.StatusCode <> Net.HttpStatusCode.OK AndAlso Not String.IsNullOrEmpty(response.Content) Then
+            If response.StatusCode <> Net.HttpStatusCode.OK Then
                 Throw WebApiException.CriarException(response)
             End If
 
@@ -1562,7 +1560,7 @@ Public Class Prospect
 
             response = req.Execute(Me)
 
-            If response.StatusCode <> Net.HttpStatusCode.OK AndAlso Not String.IsNullOrEmpty(response.Content) Then
+            If response.StatusCode <> Net.HttpStatusCode.OK Then
                 Throw WebApiException.CriarException(response)
             End If
 
@@ -1590,7 +1588,7 @@ Public Class Prospect
 
             response = req.Execute(Me)
 
-            If response.StatusCode <> Net.HttpStatusCode.OK AndAlso Not String.IsNullOrEmpty(response.Content) Then
+            If response.StatusCode <> Net.HttpStatusCode.OK Then
                 Throw WebApiException.CriarException(response)
             End If
 
@@ -2054,7 +2052,7 @@ Public Class Prospect
 
             response = req.Execute(Me)
 
-            If response.StatusCode <> Net.HttpStatusCode.OK AndAlso Not String.IsNullOrEmpty(response.Content) Then
+            If response.StatusCode <> Net.HttpStatusCode.OK Then
                 Throw WebApiException.CriarException(response)
             End If
 
@@ -2084,7 +2082,7 @@ Public Class Prospect
 
             response = req.Execute(Me)
 
-            If response.StatusCode <> Net.HttpStatusCode.OK AndAlso Not String.IsNullOrEmpty(response.Content) Then
+            If response.StatusCode <> Net.HttpStatusCode.OK Then
                 Throw WebApiException.CriarException(response)
             End If
 
@@ -2141,7 +2139,7 @@ Public Class Prospect
 
             response = req.Execute(Me)
 
-            If response.StatusCode <> Net.HttpStatusCode.OK AndAlso Not String.IsNullOrEmpty(response.Content) Then
+            If response.StatusCode <> Net.HttpStatusCode.OK Then
                 Throw WebApiException.CriarException(response)
             End If
 
@@ -2247,7 +2245,7 @@ Public Class Prospect
 
             response = req.Execute(Me)
 
-            If response.StatusCode <> Net.HttpStatusCode.OK AndAlso Not String.IsNullOrEmpty(response.Content) Then
+            If response.StatusCode <> Net.HttpStatusCode.OK Then
                 Throw WebApiException.CriarException(response)
             End If
 
@@ -2273,7 +2271,7 @@ Public Class Prospect
 
             response = req.Execute(Me)
 
-            If response.StatusCode <> Net.HttpStatusCode.OK AndAlso Not String.IsNullOrEmpty(response.Content) Then
+            If response.StatusCode <> Net.HttpStatusCode.OK Then
                 Throw WebApiException.CriarException(response)
             End If
 
@@ -2331,7 +2329,7 @@ Public Class Prospect
 
             response = req.Execute(Me)
 
-            If response.StatusCode <> Net.HttpStatusCode.OK AndAlso Not String.IsNullOrEmpty(response.Content) Then
+            If response.StatusCode <> Net.HttpStatusCode.OK Then
                 Throw WebApiException.CriarException(response)
             End If
 
@@ -2432,7 +2430,7 @@ Public Class Prospect
 
             response = req.Execute(Me)
 
-            If response.StatusCode <> Net.HttpStatusCode.OK AndAlso Not String.IsNullOrEmpty(response.Content) Then
+            If response.StatusCode <> Net.HttpStatusCode.OK Then
                 Throw WebApiException.CriarException(response)
             End If
 
