@@ -128,9 +128,8 @@ Namespace wsRevisaoPatrimonio
 
                 response = req.Execute(Me)
 
-                ' A non-OK status with an empty body returns normally. The caller cannot tell that
-                ' case apart from a successful call.
-                If response.StatusCode <> HttpStatusCode.OK AndAlso Not String.IsNullOrEmpty(response.Content) Then
+                ' Any status other than 200 raises, even when the body is empty.
+                If response.StatusCode <> HttpStatusCode.OK Then
                     Throw WebApiException.CriarException(response)
 
                 End If
