@@ -111,12 +111,9 @@ Namespace wsAnexo
 
                 response = req.Execute(Me)
 
-                ' A non-OK status with an empty or null body returns silently, so callers cannot
-                ' tell that from success.
+                ' Any status other than 200 raises, even when the body is empty.
                 If response.StatusCode <> Net.HttpStatusCode.OK Then
-                    If Not String.IsNullOrEmpty(response.Content) Then
-                        Throw WebApiException.CriarException(response)
-                    End If
+                    Throw WebApiException.CriarException(response)
                 End If
             Catch ex As Exception
                 Throw
@@ -322,8 +319,7 @@ Namespace wsAnexo
         End Function
 
         ''' <summary>
-        ''' Returns nothing. As in ExecutarComandosSql, a non-OK status with an empty body does not
-        ''' throw.
+        ''' Returns nothing. As in ExecutarComandosSql, any non-OK status throws.
         ''' </summary>
         Public Sub TestaFuncionalidadeAnexo(File As [Byte](), nomeArquivo As String)
             Dim response As RestResponse = Nothing
@@ -339,9 +335,7 @@ Namespace wsAnexo
                 response = req.Execute(Me)
 
                 If response.StatusCode <> Net.HttpStatusCode.OK Then
-                    If Not String.IsNullOrEmpty(response.Content) Then
-                        Throw WebApiException.CriarException(response)
-                    End If
+                    Throw WebApiException.CriarException(response)
                 End If
             Catch ex As Exception
                 Throw
