@@ -238,10 +238,8 @@ Namespace wsConfigGerais
 
                 response = req.Execute(Me)
 
-                ' Only a non-OK reply that carries content raises. A non-OK status with an empty
-                ' body returns normally, and callers cannot tell that case from success.
-                If response.StatusCode <> HttpStatusCode.OK AndAlso
-                   Not String.IsNullOrEmpty(response.Content) Then
+                ' Any status other than 200 raises, even when the body is empty.
+                If response.StatusCode <> HttpStatusCode.OK Then
                     Throw WebApiException.CriarException(response)
                 End If
 
