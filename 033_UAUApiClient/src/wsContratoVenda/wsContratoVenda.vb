@@ -120,10 +120,8 @@ Namespace wsContratoVenda
                 AddJsonBody(request)
                 response = req.Execute(Me)
 
-                ' A non-OK status with an empty body returns normally, and only a non-OK reply
-                ' with content raises. The same rule holds in every Sub of this class.
-                If response.StatusCode <> HttpStatusCode.OK AndAlso
-                   Not String.IsNullOrEmpty(response.Content) Then
+                ' Any status other than 200 raises, even when the body is empty.
+                If response.StatusCode <> HttpStatusCode.OK Then
                     Throw WebApiException.CriarException(response)
                 End If
                 Return
@@ -147,8 +145,7 @@ Namespace wsContratoVenda
                 AddJsonBody(request)
                 response = req.Execute(Me)
 
-                If response.StatusCode <> HttpStatusCode.OK AndAlso
-                   Not String.IsNullOrEmpty(response.Content) Then
+                If response.StatusCode <> HttpStatusCode.OK Then
                     Throw WebApiException.CriarException(response)
                 End If
                 Return
@@ -175,8 +172,7 @@ Namespace wsContratoVenda
                 AddJsonBody(request)
                 response = req.Execute(Me)
 
-                If response.StatusCode <> HttpStatusCode.OK AndAlso
-                   Not String.IsNullOrEmpty(response.Content) Then
+                If response.StatusCode <> HttpStatusCode.OK Then
                     Throw WebApiException.CriarException(response)
                 End If
                 Return
@@ -202,8 +198,7 @@ Namespace wsContratoVenda
                 AddJsonBody(request)
                 response = req.Execute(Me)
 
-                If response.StatusCode <> HttpStatusCode.OK AndAlso
-                   Not String.IsNullOrEmpty(response.Content) Then
+                If response.StatusCode <> HttpStatusCode.OK Then
                     Throw WebApiException.CriarException(response)
                 End If
                 Return
@@ -224,8 +219,7 @@ Namespace wsContratoVenda
                 AddJsonBody(request)
                 response = req.Execute(Me)
 
-                If response.StatusCode <> HttpStatusCode.OK AndAlso
-                   Not String.IsNullOrEmpty(response.Content) Then
+                If response.StatusCode <> HttpStatusCode.OK Then
                     Throw WebApiException.CriarException(response)
                 End If
                 Return
@@ -450,8 +444,7 @@ Namespace wsContratoVenda
                 AddJsonBody(request)
                 response = req.Execute(Me)
 
-                If response.StatusCode <> HttpStatusCode.OK AndAlso
-                   Not String.IsNullOrEmpty(response.Content) Then
+                If response.StatusCode <> HttpStatusCode.OK Then
                     Throw WebApiException.CriarException(response)
                 End If
                 Return
@@ -472,8 +465,7 @@ Namespace wsContratoVenda
                 AddJsonBody(request)
                 response = req.Execute(Me)
 
-                If response.StatusCode <> HttpStatusCode.OK AndAlso
-                   Not String.IsNullOrEmpty(response.Content) Then
+                If response.StatusCode <> HttpStatusCode.OK Then
                     Throw WebApiException.CriarException(response)
                 End If
                 Return
@@ -502,8 +494,7 @@ Namespace wsContratoVenda
                 AddJsonBody(request)
                 response = req.Execute(Me)
 
-                If response.StatusCode <> HttpStatusCode.OK AndAlso
-                   Not String.IsNullOrEmpty(response.Content) Then
+                If response.StatusCode <> HttpStatusCode.OK Then
                     Throw WebApiException.CriarException(response)
                 End If
                 Return
@@ -529,8 +520,7 @@ Namespace wsContratoVenda
                 AddJsonBody(request)
                 response = req.Execute(Me)
 
-                If response.StatusCode <> HttpStatusCode.OK AndAlso
-                   Not String.IsNullOrEmpty(response.Content) Then
+                If response.StatusCode <> HttpStatusCode.OK Then
                     Throw WebApiException.CriarException(response)
                 End If
                 Return
