@@ -302,10 +302,8 @@ Public Class Espelho
             _req.num_espelho = numEspelho
             MyBase.AddJsonBody(_req)
             resp = req.Execute(Me)
-            ' This throws only when the status is not 200 and the body is non-empty. A non-200
-            ' reply with a null or empty body returns normally, just like a success.
-            If resp.StatusCode <> HttpStatusCode.OK AndAlso
-                Not String.IsNullOrEmpty(resp.Content) Then
+            ' Any status other than 200 raises, even when the body is empty.
+            If resp.StatusCode <> HttpStatusCode.OK Then
                 Throw WebApiException.CriarException(resp)
             End If
 
