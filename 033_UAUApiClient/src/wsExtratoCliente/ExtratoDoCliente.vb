@@ -167,10 +167,8 @@ Public Class ExtratoDoCliente
             _req.num_venda = numVenda
             MyBase.AddJsonBody(_req)
             resp = req.Execute(Me)
-            ' As in AtualizarDataImgUauWeb, a non-200 reply with an empty or null body does not
-            ' throw, and the call ends quietly.
-            If resp.StatusCode <> HttpStatusCode.OK AndAlso
-                Not String.IsNullOrEmpty(resp.Content) Then
+            ' Any status other than 200 raises, even when the body is empty.
+            If resp.StatusCode <> HttpStatusCode.OK Then
                 Throw WebApiException.CriarException(resp)
             End If
 
