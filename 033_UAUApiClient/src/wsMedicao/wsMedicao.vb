@@ -859,11 +859,8 @@ Namespace wsMedicao
 
                 response = req.Execute(Me)
 
-                ' This raises only when the status is not 200 and the body is non-empty. A failure
-                ' status with an empty body returns normally, just like a success, so the caller
-                ' cannot tell the two apart.
-                If (response.StatusCode <> Net.HttpStatusCode.OK AndAlso
-                    Not String.IsNullOrEmpty(response.Content)) Then
+                ' Any status other than 200 raises, even when the body is empty.
+                If (response.StatusCode <> Net.HttpStatusCode.OK) Then
 
                     Throw WebApiException.CriarException(response)
                 End If
@@ -889,10 +886,8 @@ Namespace wsMedicao
 
                 response = req.Execute(Me)
 
-                ' Same rule as inserirDescontoMedicao: a non-200 status with an empty body does
-                ' not raise.
-                If (response.StatusCode <> Net.HttpStatusCode.OK AndAlso
-                  Not String.IsNullOrEmpty(response.Content)) Then
+                ' Any status other than 200 raises, even when the body is empty.
+                If (response.StatusCode <> Net.HttpStatusCode.OK) Then
 
                     Throw WebApiException.CriarException(response)
                 End If
