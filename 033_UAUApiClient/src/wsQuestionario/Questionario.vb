@@ -216,9 +216,8 @@ Namespace wsQuestionario
 
                 res = DirectCast(req.Execute(Me), RestSharp.RestResponse)
 
-                ' Unlike the functions above, a non-200 status with an empty body does not raise.
-                ' Only a failure status that comes with content reaches CriarException.
-                If res.StatusCode <> HttpStatusCode.OK AndAlso Not String.IsNullOrEmpty(res.Content) Then
+                ' Any status other than 200 raises, even when the body is empty.
+                If res.StatusCode <> HttpStatusCode.OK Then
                     Throw WebApiException.CriarException(res)
                 End If
             Catch ex As Exception
@@ -299,8 +298,8 @@ Namespace wsQuestionario
 
                 res = DirectCast(req.Execute(Me), RestSharp.RestResponse)
 
-                ' Same rule as the export: a failure status with an empty body returns silently.
-                If res.StatusCode <> HttpStatusCode.OK AndAlso Not String.IsNullOrEmpty(res.Content) Then
+                ' Any status other than 200 raises, even when the body is empty.
+                If res.StatusCode <> HttpStatusCode.OK Then
                     Throw WebApiException.CriarException(res)
                 End If
 
@@ -328,8 +327,8 @@ Namespace wsQuestionario
 
                 res = DirectCast(req.Execute(Me), RestSharp.RestResponse)
 
-                ' As with saving, a failure with an empty body is not raised.
-                If res.StatusCode <> HttpStatusCode.OK AndAlso Not String.IsNullOrEmpty(res.Content) Then
+                ' Any status other than 200 raises, even when the body is empty.
+                If res.StatusCode <> HttpStatusCode.OK Then
                     Throw WebApiException.CriarException(res)
                 End If
 
