@@ -446,8 +446,8 @@ Public Class wsReserva
     End Function
 
     ''' <summary>
-    ''' This sends no body. An error is raised only when the status is not 200 and the body has
-    ''' content. A non-200 reply with an empty body returns without error.
+    ''' This sends no body. An error is raised when the status is not 200, even with an empty
+    ''' body.
     ''' </summary>
     Public Sub ExpirarReservas()
         Dim resp As RestResponse = Nothing
@@ -459,7 +459,7 @@ Public Class wsReserva
 
             'Métodos VOID que não chamam outro método private serão executados de forma assíncrona
             'Retorno vem vazio
-            If resp.StatusCode <> Net.HttpStatusCode.OK AndAlso Not String.IsNullOrEmpty(resp.Content) Then
+            If resp.StatusCode <> Net.HttpStatusCode.OK Then
                 Throw WebApiException.CriarException(resp)
             End If
 
