@@ -124,9 +124,8 @@ Public Class wsRevisaoGeral
             Me.AddJsonBody(requisicao)
             resp = req.Execute(Me)
 
-            ' As in ExpirarReservas, a non-200 reply with an empty body is accepted without error.
-            If resp.StatusCode <> Net.HttpStatusCode.OK AndAlso
-                Not String.IsNullOrEmpty(resp.Content) Then
+            ' Any status other than 200 raises, even when the body is empty.
+            If resp.StatusCode <> Net.HttpStatusCode.OK Then
                 Throw WebApiException.CriarException(resp)
             End If
 
