@@ -441,9 +441,8 @@ Namespace wsSeguranca
                 resp = req.Execute(Me)
 
 
-                ' An error is raised only when the reply has a body. A non-200 status with an
-                ' empty body returns normally, so the caller cannot tell it apart from success.
-                If resp.StatusCode <> 200 AndAlso Not String.IsNullOrEmpty(resp.Content) Then
+                ' Any status other than 200 raises, even when the body is empty.
+                If resp.StatusCode <> 200 Then
                     Throw WebApiException.CriarException(resp)
                 End If
 
@@ -480,9 +479,8 @@ Namespace wsSeguranca
                 resp = req.Execute(Me)
 
 
-                ' As in InativarUsuarioPorSenhaErrada, a non-200 reply with an empty body is not
-                ' raised.
-                If resp.StatusCode <> 200 AndAlso Not String.IsNullOrEmpty(resp.Content) Then
+                ' Any status other than 200 raises, even when the body is empty.
+                If resp.StatusCode <> 200 Then
                     Throw WebApiException.CriarException(resp)
                 End If
 
