@@ -304,9 +304,8 @@ Namespace wsShopping
                 resp = req.Execute(Me)
 
 
-                ' A failed write whose reply has an empty body is not raised, so it returns as if
-                ' it succeeded.
-                If resp.StatusCode <> 200 AndAlso Not String.IsNullOrEmpty(resp.Content) Then
+                ' Any status other than 200 raises, even when the body is empty.
+                If resp.StatusCode <> 200 Then
                     Throw WebApiException.CriarException(resp)
                 End If
 
