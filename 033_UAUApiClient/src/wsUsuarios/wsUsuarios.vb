@@ -322,12 +322,9 @@ Public Class wsUsuarios
             request.login_usuario = loginUsuario
             AddJsonBody(request)
             resp = req.Execute(Me)
-            ' Unlike the other methods, a non-200 reply with an empty body does not throw, and the
-            ' method returns normally. It throws only when the failed response carries content.
+            ' Any status other than 200 raises, even when the body is empty.
             If resp.StatusCode <> HttpStatusCode.OK Then
-                If Not String.IsNullOrEmpty(resp.Content) Then
-                    Throw WebApiException.CriarException(resp)
-                End If
+                Throw WebApiException.CriarException(resp)
             End If
         Catch ex As Exception
             Throw
