@@ -458,12 +458,9 @@ Public Class wsVenda
             Me.AddJsonBody(req_body)
             response = req.Execute(Me)
 
-            ' A non-OK status throws only when the response has content. A non-OK reply with an
-            ' empty body returns normally, and the caller sees no error.
+            ' Any status other than 200 raises, even when the body is empty.
             If (response.StatusCode <> System.Net.HttpStatusCode.OK) Then
-                If Not String.IsNullOrEmpty(response.Content) Then
-                    Throw WebApiException.CriarException(response)
-                End If
+                Throw WebApiException.CriarException(response)
             End If
         Catch ex As Exception
             Throw
@@ -556,12 +553,9 @@ Public Class wsVenda
             Me.AddJsonBody(req_body)
             response = req.Execute(Me)
 
-            ' Same rule as FinalizarRenegociacao: a failing status with an empty body returns
-            ' without an exception.
+            ' Any status other than 200 raises, even when the body is empty.
             If (response.StatusCode <> System.Net.HttpStatusCode.OK) Then
-                If Not String.IsNullOrEmpty(response.Content) Then
-                    Throw WebApiException.CriarException(response)
-                End If
+                Throw WebApiException.CriarException(response)
             End If
 
         Catch ex As Exception
