@@ -36,15 +36,9 @@ Namespace wsCorreioEletronico
 
                 Response = req.Execute(Me)
 
-                ' A non-OK status with an empty body is ignored, and the call returns normally.
-                ' Only a non-empty body raises the server error.
+                ' Any status other than 200 raises, even when the body is empty.
                 If Response.StatusCode <> Net.HttpStatusCode.OK Then
-                    ' In Visual Basic a Nothing string compares equal to "", so a missing body
-                    ' also counts as empty here.
-                    If Response.Content <> "" Then
-                        Throw WebApiException.CriarException(Response)
-
-                    End If
+                    Throw WebApiException.CriarException(Response)
                 End If
             Catch ex As Exception
                 Throw
