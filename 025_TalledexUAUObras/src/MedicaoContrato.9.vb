@@ -51,13 +51,13 @@ Partial Public Class MedicaoContrato
 												                        ON Medicoes.Empresa_med = ItensMedicao.Empresa_Item
 													                        AND Medicoes.Cod_med =  DescMedicao.CodMed_DescM
 													                        AND Medicoes.Contrato_med = DescMedicao.Contrato_DescM
-											                        LEFT JOIN DescMedicao Aux
-												                        ON Aux.Empresa_DescM = DescMedicao.Empresa_DescM
-													                        AND Aux.CodMed_DescM = DescMedicao.CodMed_DescM
-													                        AND Aux.Contrato_DescM = DescMedicao.Contrato_DescM
-													                        AND Aux.Tipo_DescM = 0 
-													                        AND Aux.CalcDesc_DescM = 1
-													                        AND Item_descM IS NULL
+											                        OUTER APPLY (SELECT SUM(DescM.Valor_DescM) AS Valor_DescM FROM DescMedicao DescM
+												                        WHERE DescM.Empresa_DescM = DescMedicao.Empresa_DescM
+													                        AND DescM.CodMed_DescM = DescMedicao.CodMed_DescM
+													                        AND DescM.Contrato_DescM = DescMedicao.Contrato_DescM
+													                        AND DescM.Tipo_DescM = 0 
+													                        AND DescM.CalcDesc_DescM = 1
+													                        AND DescM.Item_descM IS NULL) Aux
                                                                     WHERE ItensMedicao.Empresa_Item = DescMedicao.Empresa_DescM
                                                                       AND ItensMedicao.Contrato_Item = DescMedicao.Contrato_DescM
                                                                       AND ItensMedicao.CodMed_Item = DescMedicao.CodMed_DescM
