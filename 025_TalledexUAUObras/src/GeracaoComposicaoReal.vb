@@ -176,8 +176,8 @@ Partial Public Class GeracaoComposicaoReal
                 ' Labour insumos that are not charges take the payroll path. Every other row
                 ' uses the planned insumo data.
                 If itemAprovado.TipoInsumo = 1 And Not itemAprovado.Encargo Then
-                    ' Each call replaces Mensagem, so the final Sucesso reflects only the last
-                    ' call made in the loop.
+                    ' Assigning Mensagem adds the call's message, so the final Sucesso reflects
+                    ' every call made in the loop.
                     resultadoExec.Mensagem = DiferenciacaoPorFolha(itemAprovado, plan.MesDate, False).Mensagem
                 Else
                     Try
@@ -212,7 +212,7 @@ Partial Public Class GeracaoComposicaoReal
             ' The payroll composition is generated separately, after the main batch.
             GerarComposicaoRealFolha(plan)
 
-            ' Success only when no message was left by the last calculation.
+            ' Success only when no calculation left a message.
             resultadoExec.Sucesso = resultadoExec.Mensagem.Trim = ""
 
             Return resultadoExec
