@@ -501,10 +501,6 @@ Public Class TransferenciaAdiantamento
         Return If(valor, String.Empty).Replace("'", "''")
     End Function
 
-    Private Function MontarConsultaValidacaoItemProcSIXAdContSI() As String
-        Return MontarConsultaValidacaoItemProcSIXAdContSI(_adContSI.Empresa_AdSi, _adContSI.Obra_AdSi, _adContSI.NumProc_AdSi)
-    End Function
-
     Private Function MontarConsultaValidacaoItemProcSIXAdContSI(empresa As Short, obra As String, numProcesso As Integer) As String
         Try
             ' Rows where the advance SIs on one process item exceed its price by more than one
@@ -592,10 +588,6 @@ Public Class TransferenciaAdiantamento
         Catch ex As Exception
             Throw
         End Try
-    End Function
-
-    Private Function MontarConsultaValidacaoAdContSIXAdContSIMed() As String
-        Return MontarConsultaValidacaoAdContSIXAdContSIMed(_adContSI.Empresa_AdSi, _adContSI.Obra_AdSi, _adContSI.NumProc_AdSi)
     End Function
 
     Private Function MontarConsultaValidacaoAdContSIXAdContSIMed(empresa As Short, obra As String, numProcesso As Integer) As String
