@@ -228,7 +228,8 @@ Partial Public Class GerVP
 
                         InfoPlanVenProd.Preco_pv = CalculaMediaPrecoVP(itemVp.EmpresaPlVp, itemVp.ObraPlVp, itemVp.InsumoPlVp, If(String.IsNullOrEmpty(itemVp.MesPlVp) = True, Nothing, itemVp.MesPlVp))
                         lPrecoIns = InfoPlanVenProd.Preco_pv
-                        infoPRP = objGerPlan.PreencheInfoPlanRecProd(itemVp.EmpresatransfPlVp, itemVp.ObraTransfPlVp, itemVp.MesPlVp, itemVp.ProdutoTransfPlVp, itemVp.ContratoTransfPlVp, Venda, itemVp.ObraPlVp & "*", DateTime.Parse(itemVp.DtVenPlVp).ToString("dd/MM/yyyy"), "P", 1, DateTime.Parse(itemVp.DtVenPlVp).ToString("dd/MM/yyyy"), totalQuantidade * lPrecoIns, totalQuantidade * lPrecoIns)
+                        infoPRP.Valor_Pr = totalQuantidade * lPrecoIns
+                        infoPRP.ValorReaj_Pr = totalQuantidade * lPrecoIns
 
                     End If
 

@@ -127,7 +127,8 @@ Partial Public Class GerVP
                         ' CalculaMediaPrecoVP replaces the item price.
                         planVenProdInfo.Preco_pv = CalculaMediaPrecoVP(CShort(vp.EmpresaPlVp), vp.ObraPlVp, vp.InsumoPlVp, CStr(If(String.IsNullOrEmpty(CStr(vp.MesPlVp)), DateTime.MinValue, vp.MesPlVp)))
                         preco = CDbl(planVenProdInfo.Preco_pv)
-                        planRecProdInfo = gerPlanejamento.PreencheInfoPlanRecProd(CShort(vp.EmpresatransfPlVp), vp.ObraTransfPlVp, vp.MesPlVp, vp.ProdutoTransfPlVp, vp.ContratoTransfPlVp, numVenda, vp.ObraPlVp & "*", CDate(DateTime.Parse(CStr(vp.DtVenPlVp)).ToString("dd/MM/yyyy")), "P", 1, CDate(DateTime.Parse(CStr(vp.DtVenPlVp)).ToString("dd/MM/yyyy")), qtdeVenda * preco, qtdeVenda * preco)
+                        planRecProdInfo.Valor_Pr = qtdeVenda * preco
+                        planRecProdInfo.ValorReaj_Pr = qtdeVenda * preco
                     End If
                     gerPlanejamento.AlterarPlanVenProd(planVenProdInfo)
                     ' The old receipt is deleted and then rebuilt from the new total. This keeps
