@@ -74,10 +74,9 @@ Public Class ApiFixture
             File.Copy(Path.Combine(raiz, "tests", "SiteDeTestes", "bin", "Release", "UAUApi.SiteDeTestes.dll"), Path.Combine(Site, "bin", "UAUApi.SiteDeTestes.dll"))
         End If
 
-        Environment.SetEnvironmentVariable("AWS_ENDPOINT_URL_S3", $"http://127.0.0.1:{PortaS3}")
         Dim porta = PortaLivre()
         servidor = Iniciar(Path.Combine(raiz, "stubs", "WebHost", "bin", "Release", "UauWebHost.exe"),
-            $"--address 127.0.0.1 --port {porta} --root ""{Site}""", pasta)
+            $"--address 127.0.0.1 --port {porta} --root ""{Site}""", pasta, $"http://127.0.0.1:{PortaS3}")
         Cliente = New HttpClient() With {.BaseAddress = New Uri($"http://127.0.0.1:{porta}/"), .Timeout = TimeSpan.FromMinutes(2)}
         Aguardar(porta, "the web host")
     End Sub
@@ -261,12 +260,14 @@ Public Class ApiFixture
 
     ''' <summary>
     ''' With a temporary folder, the program keeps its temporary files there (the web host's shadow copy of the site's bin
-    ''' is some 125 MB a run), so they go when the folder is deleted.
+    ''' is some 125 MB a run), so they go when the folder is deleted. An S3 address goes into that process's own
+    ''' AWS_ENDPOINT_URL_S3, not the tests' process's, which a fixture of another collection may be setting meanwhile.
     ''' </summary>
-    Friend Shared Function Iniciar(programa As String, argumentos As String, Optional temporaria As String = Nothing) As Process
+    Friend Shared Function Iniciar(programa As String, argumentos As String, Optional temporaria As String = Nothing, Optional enderecoS3 As String = Nothing) As Process
         Dim info As New ProcessStartInfo("mono", $"""{programa}"" {argumentos}") With {
             .UseShellExecute = False, .RedirectStandardOutput = True, .RedirectStandardError = True}
         If temporaria IsNot Nothing Then info.EnvironmentVariables("TMPDIR") = temporaria
+        If enderecoS3 IsNot Nothing Then info.EnvironmentVariables("AWS_ENDPOINT_URL_S3") = enderecoS3
         Dim processo = Process.Start(info)
         processo.BeginOutputReadLine()
         processo.BeginErrorReadLine()
