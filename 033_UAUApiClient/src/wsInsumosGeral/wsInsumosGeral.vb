@@ -54,7 +54,9 @@ Public Class wsInsumosGeral
         Dim response As RestResponse = Nothing
         Try
             request.Resource = "InsumosGeral\ConsultarInsumosGeralPorChave"
-
+            Dim paramReq = New InsumosGeralRequest
+            paramReq.codigo = codigo
+            request.AddJsonBody(paramReq)
 
             response = req.Execute(request)
             If response.StatusCode = Net.HttpStatusCode.OK Then
