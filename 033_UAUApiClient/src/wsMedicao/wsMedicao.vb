@@ -1581,7 +1581,7 @@ Namespace wsMedicao
                 response = req.Execute(Me)
 
                 If (response.StatusCode = Net.HttpStatusCode.OK) Then
-                    codCargo = response.Content
+                    codCargo = Newtonsoft.Json.JsonConvert.DeserializeObject(Of String)(response.Content)
                 Else
                     Throw WebApiException.CriarException(response)
                 End If
