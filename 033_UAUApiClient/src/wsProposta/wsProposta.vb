@@ -375,6 +375,8 @@ Namespace wsProposta
                         ' ValorTotal_pp must hold values in every row.
                         If dr("NumParc_pp") = 0 AndAlso dr("ValorTotal_pp") = 0 Then
                             .valorParcela = 0
+                        Else
+                            .valorParcela = dr("ValorParc_pp")
                         End If
                         .valorTotalParcela = dr("ValorTotal_pp")
                         .percentualParcela = dr("PorcParc_pp")
