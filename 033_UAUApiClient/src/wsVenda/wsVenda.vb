@@ -324,7 +324,7 @@ Public Class wsVenda
             response = req.Execute(Me)
 
             If response.StatusCode = System.Net.HttpStatusCode.OK Then
-                Return Newtonsoft.Json.JsonConvert.DeserializeObject(response.Content)
+                Return Newtonsoft.Json.JsonConvert.DeserializeXmlNode(response.Content)
             Else
                 Throw WebApiException.CriarException(response)
             End If
