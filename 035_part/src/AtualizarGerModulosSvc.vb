@@ -15,6 +15,7 @@ End Interface
 Public Class WcfAtualizadorGerModulosClient
 
     Dim REgistradorDRADEVIO As IAtualizadorGerModulosSvc
+    Dim FabricaCanal As DuplexChannelFactory(Of IAtualizadorGerModulosSvc)
     Dim Parametros As String
     Dim arquivos() As String
     Dim iniciado As Boolean = False
@@ -42,6 +43,8 @@ Public Class WcfAtualizadorGerModulosClient
         Binding.SendTimeout = New TimeSpan(1, 30, 0)
 
         Dim C As New DuplexChannelFactory(Of IAtualizadorGerModulosSvc)(Registrador, Binding, New EndpointAddress("net.pipe://localhost/GerModulosSvc/AtualizarGerModulos"))
+        If FabricaCanal IsNot Nothing Then FabricaCanal.Abort()
+        FabricaCanal = C
         REgistradorDRADEVIO = C.CreateChannel
         Return ""
 
