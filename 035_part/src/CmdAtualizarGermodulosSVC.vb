@@ -51,7 +51,12 @@ Public Class CmdAtualizarGermodulosSVC
         OnExecutarAcao("Iniciando Atualização do UAUGerModulos")
 
         ' Returns only after the worker thread finishes.
-        AtualizarServicoAsync()
+        Try
+            AtualizarServicoAsync()
+            ret = True
+        Finally
+            canal.Abort()
+        End Try
 
         Return ret
 
