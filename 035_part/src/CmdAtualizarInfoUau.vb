@@ -18,6 +18,7 @@ Public Class CmdAtualizarInfoUau
     End Sub
 
     Public Overrides Function Executar() As Boolean
+        Dim backupRealizado As Boolean = False
         Try
             Dim copiarArq As CmdCopiarArquivos = New CmdCopiarArquivos("COPIARQ")
 
@@ -41,6 +42,7 @@ Public Class CmdAtualizarInfoUau
             LimparDiretorio(destinoArquivo.TrimEnd("\"c) & "\temp")
 
             ExecutarBackupInfoUau(destinoArquivo)
+            backupRealizado = True
 
             OnExecutarAcao("Copiando o atualizador (" & nomeArquivo & ")  " & _
                            "da pasta " & origemArquivo & " " & _
@@ -64,10 +66,16 @@ Public Class CmdAtualizarInfoUau
             OnExecutarAcao("Arquivos do atualizador copiados com sucesso.")
 
             IniciarServicoInfoUau()
+            Return True
         Catch ex As Exception
             OnExecutarAcao("Erro na atualização do InfoUau, iniciando Rollback." & vbCrLf & ex.Message)
             OnErroAtualizandoArquivo("Erro na atualização do InfoUau, iniciando Rollback." & vbCrLf)
-            RollbackAtualizacaoInfoUau(destinoArquivo)
+            If backupRealizado Then
+                RollbackAtualizacaoInfoUau(destinoArquivo)
+            ElseIf destinoArquivo IsNot Nothing Then
+                IniciarServicoInfoUau()
+            End If
+            Return False
         End Try
     End Function
 
@@ -91,7 +99,7 @@ Public Class CmdAtualizarInfoUau
     Private Sub PararServicoInfoUau()
         Try
             Dim timeout As TimeSpan = TimeSpan.FromMilliseconds(10000)
-            Dim svc As ServiceController = New ServiceController("InfoUAU")
+            Using svc As ServiceController = New ServiceController("InfoUAU")
 
             If Not svc Is Nothing Then
                 If svc.Status = ServiceControllerStatus.Running Or _
@@ -118,6 +126,7 @@ Public Class CmdAtualizarInfoUau
                     Throw New Exception("Não foi possivel fechar o processo do Gerenciador do infoUau." & vbCrLf & ex.Message)
                 End Try
             End If
+            End Using
 
         Catch ex As Exception
             OnExecutarAcao("Erro ao parar o serviço do InfoUau." & vbCrLf & ex.Message)
@@ -129,7 +138,7 @@ Public Class CmdAtualizarInfoUau
     Private Sub IniciarServicoInfoUau()
         Try
             Dim timeout As TimeSpan = TimeSpan.FromMilliseconds(10000)
-            Dim svc As ServiceController = New ServiceController("InfoUAU")
+            Using svc As ServiceController = New ServiceController("InfoUAU")
 
             If Not svc Is Nothing Then
                 If svc.Status = ServiceControllerStatus.Paused Or _
@@ -147,15 +156,14 @@ Public Class CmdAtualizarInfoUau
 
                 Try
                     Dim myProcess As Process = New Process()
-                    Dim myProcessInfo As New ProcessStartInfo(destinoArquivo.Trim("\"c) & "\" & ARQUIVO_GERENCIADOR)
+                    Dim myProcessInfo As New ProcessStartInfo(destinoArquivo.TrimEnd("\"c) & "\" & ARQUIVO_GERENCIADOR)
                     myProcessInfo.UseShellExecute = False
                     myProcessInfo.RedirectStandardOutput = True
-                    myProcessInfo.WorkingDirectory = destinoArquivo.Trim("\"c)
+                    myProcessInfo.WorkingDirectory = destinoArquivo.TrimEnd("\"c)
                     myProcessInfo.WindowStyle = ProcessWindowStyle.Maximized
 
                     myProcess.StartInfo = myProcessInfo
                     myProcess.Start()
-                    myProcess.WaitForExit()
                     myProcess.Close()
                 Catch ex As Exception
                     OnExecutarAcao("Erro ao executar o processo do Gerenciador InfoUau." & vbCrLf & ex.Message)
@@ -163,6 +171,7 @@ Public Class CmdAtualizarInfoUau
                     Throw New Exception("Não foi possivel executar o processo do Gerenciador do infoUau." & vbCrLf & ex.Message)
                 End Try
             End If
+            End Using
 
         Catch ex As Exception
             OnExecutarAcao("Erro ao iniciar o serviço do InfoUau." & vbCrLf & ex.Message)
@@ -249,6 +258,7 @@ Public Class CmdAtualizarInfoUau
 
             myProcess.StartInfo = myProcessInfo
             myProcess.Start()
+            myProcess.StandardOutput.ReadToEnd()
             myProcess.WaitForExit()
             myProcess.Close()
         Catch ex As Exception
