@@ -237,7 +237,7 @@ Public Class CmdCopiarArquivos
                         ' Only the text after the last "\" is used, because RenameFile takes a
                         ' bare name. The result is the prefix, the timestamp, the file name and
                         ' ".old".
-                        nomeNovo = PrefixoArquivosAntigos & DateTime.Now.ToString("dd-MM-yyyy-hhmmss") & Arquivo.Substring(Arquivo.LastIndexOf("\") + 1) & ".old"
+                        nomeNovo = PrefixoArquivosAntigos & DateTime.Now.ToString("dd-MM-yyyy-HHmmss") & Arquivo.Substring(Arquivo.LastIndexOf("\") + 1) & ".old"
                         My.Computer.FileSystem.RenameFile(arquivoDestino, nomeNovo)
                         ' This assignment replaces all attributes, so the backup ends up with only
                         ' Hidden set.
