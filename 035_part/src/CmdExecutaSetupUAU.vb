@@ -143,6 +143,7 @@ Inherits CmdExecutor
                 servico.ExecutarInstalacaoAsync()
 
             End If
+            Return True
         Catch ex As Exception
             OnExecutarAcao("ERRO - CmdExecutaSetupUAU - Executar - " + ex.Message.ToString())
             System.Threading.Thread.Sleep(2000)
