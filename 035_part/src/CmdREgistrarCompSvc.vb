@@ -9,8 +9,8 @@ Public Class CmdREgistrarCompSvc
     End Sub
 
     ''' <summary>
-    ''' Sends the registration to the service asynchronously and has no Return, so the result is
-    ''' always False.
+    ''' Sends the registration to the service asynchronously and returns True once the request
+    ''' has been dispatched.
     ''' </summary>
     Public Overrides Function Executar() As Boolean
         Wcfc = New WcfRegCompsClient(Me.Parametros)
@@ -20,6 +20,7 @@ Public Class CmdREgistrarCompSvc
         'Envia o comando para ser processado como tarefa no serviço 
         Wcfc.ExecutarRegistroAsync()
 
+        Return True
     End Function
 
     Private Sub RecebeNotificaoRegComp(ByVal Acao As String)
