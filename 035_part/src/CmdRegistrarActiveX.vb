@@ -26,7 +26,7 @@ Public Class CmdRegistrarActiveX
                 acaologinGeral = True
             End If
         Catch ex As Exception
-            Throw New Exception("Erro ao interpretar os comandos")
+            Throw New Exception("Erro ao interpretar os comandos", ex)
         End Try
 
         OnExecutarAcao("Buscando Informações dos arquivos...")
@@ -36,6 +36,7 @@ Public Class CmdRegistrarActiveX
         Try
             OnExecutarAcao("Iniciar registro dos arquivos...")
             RegistrarArquivos(strCaminho, VetARquivos)
+            Return True
         Catch ex As UnauthorizedAccessException
             Throw New UnauthorizedAccessException("Não foi possível registrar os componentes, usuário não possui permissão.")
         End Try
@@ -49,7 +50,7 @@ Public Class CmdRegistrarActiveX
             For i As Integer = 0 To vetARquivos.Length - 1
                 OnExecutarAcao(String.Format("Registrando componente {0} ", vetARquivos(i).Nome))
 
-                Dim oProcess As New System.Diagnostics.Process()
+                Using oProcess As New System.Diagnostics.Process()
                 Dim oStartInfo As New System.Diagnostics.ProcessStartInfo()
                 ' The full path is quoted so that a folder containing spaces reaches regsvr32 as a
                 ' single argument.
@@ -77,6 +78,7 @@ Public Class CmdRegistrarActiveX
                         ' Executar turns this exception into a permission error message.
                         Throw New UnauthorizedAccessException("Não tem permissão!")
                 End Select
+                End Using
             Next
 
 
