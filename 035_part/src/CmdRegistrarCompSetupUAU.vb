@@ -59,12 +59,12 @@ Public Class CmdRegistrarCompSetupUAU
             If RegistroUnistallW3264.Get.ExisteProgramaInstalado(cmdUpgrSp.SETUPUAU, cmdUpgrSp.SETUPUAUVersao) Then
                 AddHandler cmdRegComp.ExecutarAcao, AddressOf Me.OnExecutarAcao
                 AddHandler cmdRegComp.ErroAtualizandoArquivo, AddressOf Me.OnErroAtualizandoArquivo
-                cmdRegComp.Executar()
+                Return cmdRegComp.Executar()
             Else
                 OnExecutarAcao("Não foi possível registrar os componente. É necessário a instalação do SETUP UAU " & cmdUpgrSp.nomeArquivo & ", de versão " & cmdUpgrSp.SETUPUAUVersao & " ou superior. Baixe o arquivo e diponibilize-o na pasta \modulos no servidor!")
-                ' Pauses five seconds after the message. The function has no Return, so it always
-                ' yields False.
+                ' Pauses five seconds after the message, then yields False.
                 System.Threading.Thread.Sleep(5000)
+                Return False
             End If
 
         Finally
