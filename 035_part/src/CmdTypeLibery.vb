@@ -130,7 +130,7 @@ Public Class CmdTypeLibery
     End Sub
 
     Private Sub RegistrarArquivosTypeLibery(ByVal strCaminho As String, ByVal nomeArquivo As String)
-        Dim proc As Process
+        Dim proc As Process = Nothing
         Dim startInfo As ProcessStartInfo
         Dim strArquivoOrigem As String
         Dim strErro As String = ""
@@ -171,6 +171,8 @@ Public Class CmdTypeLibery
         Catch ex As Exception
             Throw ex
 
+        Finally
+            If proc IsNot Nothing Then proc.Dispose()
         End Try
     End Sub
 
