@@ -10,25 +10,25 @@ Imports System.Runtime.InteropServices
 ''' <remarks></remarks>
 Public Class DLLRegister
     ''' <summary>
-    ''' LoadLibraryA takes an ANSI path, and module handles are held as Integer.
+    ''' LoadLibraryA takes an ANSI path, and module handles are held as IntPtr.
     ''' </summary>
     Private Declare Function GetLastError Lib "kernel32" () As Long
-    Private Declare Function LoadLibrary Lib "kernel32" Alias "LoadLibraryA" (ByVal lpLibFileName As String) As Integer
-    Private Declare Function FreeLibrary Lib "kernel32" (ByVal hLibModule As Integer) As Long
+    Private Declare Function LoadLibrary Lib "kernel32" Alias "LoadLibraryA" (ByVal lpLibFileName As String) As IntPtr
+    Private Declare Function FreeLibrary Lib "kernel32" (ByVal hLibModule As IntPtr) As Long
     Private Const FORMAT_MESSAGE_FROM_SYSTEM As Integer = &H1000
     Private Const MAX_MESSAGE_LENGTH As Integer = &H200
 
     ' Verifica se a DLL Informada está registrada no sistema
     Public Shared Function IsDLLAvailable(ByVal [DllFilename] As String) As Boolean
-        Dim lhModule As Integer
+        Dim lhModule As IntPtr
         Try
             'Executa LoadLibrary (API Windows)
             'para verificar se a DLL está registrada ou não
             lhModule = LoadLibrary(DllFilename)
 
             ' This only checks that LoadLibrary can load the file; the registry is not consulted.
-            ' Any handle above 32 counts as success, and a FreeLibrary failure still returns True.
-            If lhModule > 32 Then
+            ' Any non-null handle counts as success, and a FreeLibrary failure still returns True.
+            If lhModule <> IntPtr.Zero Then
                 ' Sucesso 
                 '  - Libera uma instância da Library LoadLibrary
                 Try
