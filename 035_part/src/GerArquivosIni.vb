@@ -86,7 +86,7 @@ Public Class GerArquivosIni
                                 ByVal strValor As String)
         Dim Gravado As Integer = GravarChave(My.Computer.FileSystem.CombinePath(strCaminhoUAUBD, "uaubd.ini"), _
                                              "SQL Server", Me.NomeChave(ChaveAGravar), strValor)
-
+        If Gravado = 0 Then Throw New Exception("Não foi possível gravar a chave no arquivo uaubd.ini.")
 
     End Sub
     ''' <summary>
