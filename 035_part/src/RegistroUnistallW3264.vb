@@ -100,18 +100,24 @@ Public Class RegistroUnistallW3264
         Property Versao As String
     End Class
 
+    Private Shared Function LerObjeto(chave As RegistryKey, nome As String) As ObjetosInstall
+        Using subchave As RegistryKey = chave.OpenSubKey(nome)
+            Return New ObjetosInstall With {
+                .Nome = subchave.GetValue("DisplayName"),
+                .Versao = subchave.GetValue("DisplayVersion")}
+        End Using
+    End Function
+
     Private Function GetObjetos32bits(nomechave As String) As List(Of ObjetosInstall)
         Try
             If key32 Is Nothing Then
                 Return New List(Of ObjetosInstall)
             End If
             Dim lista = (From nome As String In key32.GetSubKeyNames
-                         Select New With {.Nome = nome, .Key = key32.OpenSubKey(nome)})
+                         Select New With {.Nome = nome})
 
             Dim lista2 As List(Of ObjetosInstall) = (From x In lista
-                                                    Select New ObjetosInstall With {
-                                                        .Nome = x.Key.GetValue("DisplayName"),
-                                                        .Versao = x.Key.GetValue("DisplayVersion")}).ToList
+                                                    Select LerObjeto(key32, x.Nome)).ToList
 
             If lista2 Is Nothing Then Return New List(Of ObjetosInstall)
 
@@ -131,12 +137,10 @@ Public Class RegistroUnistallW3264
                 Return New List(Of ObjetosInstall)
             End If
             Dim lista = (From nome As String In key64.GetSubKeyNames
-                         Select New With {.Nome = nome, .Key = key64.OpenSubKey(nome)})
+                         Select New With {.Nome = nome})
 
             Dim lista2 As List(Of ObjetosInstall) = (From x In lista
-                                                    Select New ObjetosInstall With {
-                                                        .Nome = x.Key.GetValue("DisplayName"),
-                                                        .Versao = x.Key.GetValue("DisplayVersion")}).ToList
+                                                    Select LerObjeto(key64, x.Nome)).ToList
 
             If lista2 Is Nothing Then Return New List(Of ObjetosInstall)
 
