@@ -67,9 +67,9 @@ Public Class Utils
             If fiOrigem.Exists = False Then Return False
             If fiDestino.Exists = False Then Return True
 
-            Dim VersaoOrigem As String = Utils.GetSoNumeros(Utils.BuscarVersaoArquivo(CaminhoOrigem, NomeArquivo))
-            Dim VersaoDestino As String = Utils.GetSoNumeros(Utils.BuscarVersaoArquivo(CaminhoDestino, NomeArquivo))
-            If CType(VersaoOrigem, Long) > CType(VersaoDestino, Long) Then
+            Dim VersaoOrigem As String = Utils.BuscarVersaoArquivo(CaminhoOrigem, NomeArquivo)
+            Dim VersaoDestino As String = Utils.BuscarVersaoArquivo(CaminhoDestino, NomeArquivo)
+            If CompararVersoes(VersaoOrigem, VersaoDestino) > 0 Then
                 Return True
             End If
             Return False
@@ -77,6 +77,16 @@ Public Class Utils
             ValidarErrosLog(ex, "ExisteNovaVersaoArquivo")
             Throw
         End Try
+    End Function
+    Public Shared Function CompararVersoes(v1 As String, v2 As String) As Integer
+        Dim p1() As String = v1.Split("."c)
+        Dim p2() As String = v2.Split("."c)
+        For i As Integer = 0 To Math.Max(p1.Length, p2.Length) - 1
+            Dim n1 As Long = If(i < p1.Length, CType(GetSoNumeros(p1(i)), Long), 0L)
+            Dim n2 As Long = If(i < p2.Length, CType(GetSoNumeros(p2(i)), Long), 0L)
+            If n1 <> n2 Then Return n1.CompareTo(n2)
+        Next
+        Return 0
     End Function
     Public Shared Function ExisteArquivo(path As String, arquivo As String, versao As String) As Boolean
         Try
@@ -177,6 +187,8 @@ Public Class Utils
             If param.StartsWith(Parametro, True, Nothing) Then
                 If blnRemoverParametro Then
                     retorno = param.Remove(0, Parametro.Length)
+                Else
+                    retorno = param
                 End If
                 retorno = retorno.Trim
                 Exit For
@@ -190,8 +202,8 @@ Public Class Utils
             Dim lista As New System.Collections.ArrayList
             For Each param As String In VetParams
                 If param.StartsWith(PArametro) Then
-                    If blnRemoverParametro Then param.Remove(0, PArametro.Length)
-                    lista.Add(param.Substring(1).Trim)
+                    If blnRemoverParametro Then param = param.Remove(0, PArametro.Length)
+                    lista.Add(param.Trim)
                 End If
             Next
             If lista.Count = 0 Then Return Nothing
