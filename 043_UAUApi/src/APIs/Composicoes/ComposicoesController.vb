@@ -1,5 +1,6 @@
 Imports System.Net
 Imports System.Net.Http
+Imports System.Text.RegularExpressions
 Imports System.Web.Http
 Imports Swashbuckle.Swagger.Annotations
 Imports Talledex.UAU.Comp
@@ -128,7 +129,7 @@ Namespace APIs.Composicoes
                 }
 
             Try
-                If comandosNaoPermitidos.Any(Function(x) request.filtro.ToUpper.Contains($" {x} ") Or request.filtro.ToUpper.Contains($"{Environment.NewLine}{x} ")) Then
+                If comandosNaoPermitidos.Any(Function(x) Regex.IsMatch(request.filtro, $"(?<![A-Za-z0-9_]){Regex.Escape(x)}(?![A-Za-z0-9_])", RegexOptions.IgnoreCase)) Then
                     Return ResponseHandler.BadRequest($"O filtro informado contém comandos não permitidos, verifique.{Environment.NewLine}Comandos não permitidos: {String.Join(", ", comandosNaoPermitidos.ToArray())}")
                 End If
                 Try
