@@ -134,6 +134,7 @@ Namespace APIs.NotasFiscais
                         _mensagensRetorno.Add(_mensagemRetornoIncluirArquivo)
                     End If
                     _mensagemRetornoIncluirArquivo = ""
+                    _mensagemRetornoChaveArquivo = ""
                     contador += 1
                 Next
                 If Not result Then
