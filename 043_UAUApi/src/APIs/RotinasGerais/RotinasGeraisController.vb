@@ -454,6 +454,9 @@ Namespace APIs.RotinasGerais
                 End Try
 
             Catch ex As Exception
+                If request Is Nothing Then
+                    Return ResponseHandler.ServerError(ex)
+                End If
                 Throw New Exception("Erro. Params: Id: " & request.Id & " Personalizado: " & request.Personalizado & " Parameters: " & String.Join(",", request.Parameters) & " --- " & ex.Message)
             End Try
 
