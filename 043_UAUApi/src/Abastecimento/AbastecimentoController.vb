@@ -29,6 +29,7 @@ Namespace Abastecimento
 
                 If Not resultadoExecucao.Sucesso Then
                     request.mensagem_critica = resultadoExecucao.Mensagem
+                    Return BadRequest(resultadoExecucao.Mensagem)
                 End If
 
                 Return Ok(infoAbastecimento.NumSeq_Abas)
