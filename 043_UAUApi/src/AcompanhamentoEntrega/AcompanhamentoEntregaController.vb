@@ -150,6 +150,7 @@ Namespace AcompanhamentoEntrega
             Dim moedaAtiva As String
             Dim mgr As DAL.TransactionMgr
             Dim numproc As Long = 0
+            Dim transacaoAberta As Boolean = False
 
             ' The manager is taken before the Try so the Catch block can reach the same instance
             ' to roll back.
@@ -195,6 +196,7 @@ Namespace AcompanhamentoEntrega
                     ' The transaction opens only after every item is built and the currency is
                     ' read, so a malformed item fails before anything is written.
                     mgr.BeginTransaction()
+                    transacaoAberta = True
 
                     ' The process number is kept in a Long so it can be reused after the commit to
                     ' read the process again.
@@ -207,6 +209,7 @@ Namespace AcompanhamentoEntrega
                     ' this transaction.
                     If resExecucao.Sucesso = True Then
                         mgr.CommitTransaction()
+                        transacaoAberta = False
 
                         Dim parConfGeral = gerConfiguracoes.ConsultarConfigGerais("ConfGeral", "WReaproveitarSaldoPedidos")
                         ' ToUpper makes the setting case-insensitive, so "Sim" and "sim" also
@@ -231,6 +234,7 @@ Namespace AcompanhamentoEntrega
                         ' empty text after the separator.
                         If resExecucao.Mensagem.Trim = "" Then resExecucao.Mensagem = "Houve um erro na atualização do processo de entrega."
                         mgr.RollbackTransaction()
+                        transacaoAberta = False
                     End If
 
                     ' The reply is the success flag and the message joined by " | ", e.g. "False |
@@ -242,7 +246,7 @@ Namespace AcompanhamentoEntrega
 
                 Return Ok(retorno.ToString)
             Catch ex As Exception
-                mgr.RollbackTransaction()
+                If transacaoAberta Then mgr.RollbackTransaction()
                 Return ResponseHandler.ServerError(ex)
             End Try
         End Function
@@ -326,8 +330,9 @@ Namespace AcompanhamentoEntrega
                     resExecucao = gerAcompEntrega.InserirNFXML(request.chaven_fe, request.empresa, request.obra, request.processo,
                                                                               UsuarioAutenticado.ToUpper, request.chaven_fe)
 
-                    ' The result of InserirNFXML is not inspected, and the reply is an empty Ok
-                    ' whenever no exception is raised.
+                    ' An unsuccessful result of InserirNFXML is answered as a bad request with its
+                    ' message; otherwise the reply is an empty Ok.
+                    If Not resExecucao.Sucesso Then Return ResponseHandler.BadRequest(resExecucao.Mensagem)
                     Return Ok("")
                 Else
                     Return ResponseHandler.BadRequest("A chave NFe não pode ser menor que 44 caracteres")
