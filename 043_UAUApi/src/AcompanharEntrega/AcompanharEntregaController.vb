@@ -23,6 +23,11 @@ Namespace AcompanharEntrega
           Return ResponseHandler.BadRequest("Empresa e/ou obra informadas não existem.")
         End If
 
+        Dim resultadoPermissaoObra As ResultadoExecucao = gerObras.VerificarUsuarioAcessoNaObra(AutenticadorHandler.UsuarioAutenticado(), request.empresa, request.obra)
+        If resultadoPermissaoObra.Sucesso = False Then
+          Return ResponseHandler.NaoAutorizado(resultadoPermissaoObra.Mensagem)
+        End If
+
         Return Ok(RetornarProcessos(request))
 
       Catch ex As Exception
