@@ -71,11 +71,13 @@ Namespace Atendimento
                 Select Case request.tipo_bol
                     Case tPostBoletosGeradosTipo.Bancaria
                         oGerBoleto.MontaChaveEcomentarioBoleto(request.banco & "|" & request.seu_numero, 1, "", vComent, "")
+                        dadosComplementares.Coment = vComent
                         dadosComplementares.acao = Comp.Enumeradores.AcaoAtendimento.boleto
 
                         numatend = GerAtendimentoAuto.GerarAtendimentoAuto(dadosComplementares)
                     Case tPostBoletosGeradosTipo.PrimeiraVia
                         oGerBoleto.MontaChaveEcomentarioBoleto(request.banco & "|" & request.seu_numero, 2, "", vComent, "")
+                        dadosComplementares.Coment = vComent
                         dadosComplementares.acao = Comp.Enumeradores.AcaoAtendimento.segViaBoleto
 
                         numatend = GerAtendimentoAuto.GerarAtendimentoAuto(dadosComplementares)
