@@ -264,7 +264,7 @@ Namespace Autenticador
                     _newDados.Item("dtnasc") = rsDadosPessoais.Fields("dtnasc_pes").Value
                     _newDados.Item("email") = rsDadosPessoais.Fields("Email_pes").Value
                     _newDados.Item("login") = rsDadosPessoais.Fields("Login_pes").Value
-                    _newDados.Item("senha") = rsDadosPessoais.Fields("Senha_pes").Value
+                    _newDados.Item("senha") = String.Empty
                     dtDadosPessoais.Rows.Add(_newDados)
 
                     rsDadosTelefone = objGerPessoas.ConsultarTelefonePesPorChave(_codPes).DefaultView
