@@ -376,9 +376,9 @@ Namespace BoletoServices
                             listaResponse.Add(boletoCliente)
                         Next
                     Next
-
-                    Return Ok(listaResponse)
                 End If
+
+                Return Ok(listaResponse)
 
             Catch ex As Exception
 
@@ -458,6 +458,11 @@ Namespace BoletoServices
                 Else
                     Return ResponseHandler.ServerError(ex)
                 End If
+            Finally
+                If secao IsNot Nothing Then
+                    secao.Dispose()
+                End If
+                stream.Dispose()
             End Try
 
         End Function
