@@ -4,11 +4,13 @@ Public Class CacheHeader
     Inherits ActionFilterAttribute
 
     Public Overrides Sub OnActionExecuted(actionExecutedContext As HttpActionExecutedContext)
-        actionExecutedContext.Response.Headers.CacheControl = New CacheControlHeaderValue() With
-        {
-            .MaxAge = TimeSpan.FromSeconds(60),
-            .MustRevalidate = True,
-            .[Public] = True
-        }
+        If actionExecutedContext.Response IsNot Nothing Then
+            actionExecutedContext.Response.Headers.CacheControl = New CacheControlHeaderValue() With
+            {
+                .MaxAge = TimeSpan.FromSeconds(60),
+                .MustRevalidate = True,
+                .[Public] = True
+            }
+        End If
     End Sub
 End Class
