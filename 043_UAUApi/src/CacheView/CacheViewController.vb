@@ -7,7 +7,6 @@ Namespace CacheView
     Public Class CacheViewController
         Inherits ApiController
 
-        <AllowAnonymous>
         <Route("ViewErrorLog")>
         Public Function ViewErrorLog() As IHttpActionResult
             Try
@@ -20,7 +19,6 @@ Namespace CacheView
             End Try
         End Function
 
-        <AllowAnonymous>
         <Route("ViewLog")>
         Public Function ViewLog() As IHttpActionResult
             Try
@@ -44,7 +42,6 @@ Namespace CacheView
             End Try
         End Function
 
-        <AllowAnonymous>
         <Route("ViewTableLogValue")>
         Public Function ViewTableLogValue() As IHttpActionResult
             Try
