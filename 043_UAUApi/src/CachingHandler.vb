@@ -56,15 +56,19 @@ Public Class CachingHandler
         Dim cache As New CachingHandler
         Dim listaErros As New List(Of Object)
 
-        listaErros = cache.GetCache(keyError)
+        SyncLock errorLock
+            listaErros = cache.GetCache(keyError)
 
-        If listaErros Is Nothing Then
-            listaErros = New List(Of Object)
-        End If
+            If listaErros Is Nothing Then
+                listaErros = New List(Of Object)
+            Else
+                listaErros = New List(Of Object)(listaErros)
+            End If
 
-        listaErros.Add(erro)
+            listaErros.Add(erro)
 
-        cache.AddCache(listaErros, keyError, timeExpireError)
+            cache.AddCache(listaErros, keyError, timeExpireError)
+        End SyncLock
     End Sub
 
     ''' <summary>
@@ -72,6 +76,8 @@ Public Class CachingHandler
     ''' by side in it.
     ''' </summary>
     Private Shared cache As ObjectCache = MemoryCache.Default
+
+    Private Shared ReadOnly errorLock As New Object
 
 
 End Class
