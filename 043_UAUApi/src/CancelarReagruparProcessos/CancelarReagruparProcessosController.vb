@@ -203,10 +203,9 @@ Namespace CancelarReagruparProcessos
                             .parcelas.DtVencParc_Proc = Date.Parse(item("vencimento"))
                             .parcelas.DtPagParc_Proc = Date.Parse(item("vencimento"))
                             .parcelas.ValorParc_Proc = item("valorParcela")
-                            ' CInt rounds to the nearest integer with ties to even: 10.5 becomes
-                            ' 10, 11.5 becomes 12, and 12.7 becomes 13.
-                            .parcelas.AcrescParc_Proc = CInt(item("acrescimos"))
-                            .parcelas.DescParc_Proc = CInt(item("descontos"))
+                            ' CDec keeps the cents of surcharges and discounts.
+                            .parcelas.AcrescParc_Proc = CDec(item("acrescimos"))
+                            .parcelas.DescParc_Proc = CDec(item("descontos"))
                             .parcelas.ProvParc_Proc = 0
                             .parcelas.StatusParc_proc = 0
                             .parcelas.DocFiscal_Proc = CInt(item("docFiscal"))
