@@ -93,6 +93,7 @@ Namespace CategoriaEquipamento
 
                 If Not o_result.Sucesso Then
                     request.mensagem_retorno = o_result.Mensagem
+                    Return BadRequest(o_result.Mensagem)
                 End If
 
                 Return Ok(_objInfo.Codigo_CatEqu)
