@@ -110,10 +110,21 @@ Namespace CessaoRecebiveis
             Dim usuarioLog = UCase(AutenticadorHandler.UsuarioAutenticado())
             Dim gerPermissoes = New Comp.GerPermissoes()
             ' Registering needs ManutencaoVendaCarteira. Generating the sale also needs
-            ' ManutencaoVendaCarteiraGerarVenda, which is checked only after the commit.
+            ' ManutencaoVendaCarteiraAprovar and ManutencaoVendaCarteiraGerarVenda, checked
+            ' before anything is written.
             Dim validaPermissao = gerPermissoes.UsuarioPossuiPermissao(usuarioLog, "VEVENDACARTEIRA", EnumPermissaoUAU.ManutencaoVendaCarteira)
             If Not validaPermissao.TemPermissao Then
                 Return ResponseHandler.NaoAutorizado(validaPermissao.MensValidacao)
+            End If
+            If request.GerarVendaDoContrato Then
+                validaPermissao = gerPermissoes.UsuarioPossuiPermissao(usuarioLog, "VEVENDACARTEIRA", EnumPermissaoUAU.ManutencaoVendaCarteiraAprovar)
+                If Not validaPermissao.TemPermissao Then
+                    Return ResponseHandler.NaoAutorizado(validaPermissao.MensValidacao)
+                End If
+                validaPermissao = gerPermissoes.UsuarioPossuiPermissao(usuarioLog, "VEVENDACARTEIRA", EnumPermissaoUAU.ManutencaoVendaCarteiraGerarVenda)
+                If Not validaPermissao.TemPermissao Then
+                    Return ResponseHandler.NaoAutorizado(validaPermissao.MensValidacao)
+                End If
             End If
 
             ' Work access is checked here only for request.Obras. Works reached through parcels
@@ -158,7 +169,7 @@ Namespace CessaoRecebiveis
                 transaction.BeginTransaction()
                 hasTransaction = True
 
-                Dim gerVenda As New Comp.GerVenda()
+                Using gerVenda As New Comp.GerVenda()
                 ' The header insert must come first, because its returned id links every child row
                 ' built below.
                 genCod = gerVenda.InserirCessaoRecebiveis(infoVendaCarteira)
@@ -181,6 +192,7 @@ Namespace CessaoRecebiveis
                 ' Any of the three lists may be Nothing here. With only request.Obras given,
                 ' listParcela and listReceberRecebida are both Nothing.
                 gerVenda.InserirDadosCessaoRecebiveis(listObra, listParcela, listReceberRecebida)
+                End Using
 
                 transaction.CommitTransaction()
                 ' Cleared right after the commit so that a later exception, for example during
@@ -195,9 +207,9 @@ Namespace CessaoRecebiveis
                 End If
 
                 If genCod > 0 Then
-                    ' The contract and its child rows are already committed here. A missing
-                    ' sale-generation permission or a failed sale still leaves the contract saved,
-                    ' and the caller only sees the refusal or the sale message.
+                    ' The contract and its child rows are already committed here. The
+                    ' permissions were checked before the insert; a failed sale still leaves the
+                    ' contract saved, and the caller only sees the sale message.
                     If request.GerarVendaDoContrato Then
                         validaPermissao = gerPermissoes.UsuarioPossuiPermissao(usuarioLog, "VEVENDACARTEIRA", EnumPermissaoUAU.ManutencaoVendaCarteiraGerarVenda)
                         If Not validaPermissao.TemPermissao Then
@@ -206,7 +218,7 @@ Namespace CessaoRecebiveis
                             ' The response is 200 whether or not the sale was generated.
                             ' resultadoVenda.Sucesso is not checked, and its message, success or
                             ' failure, is appended to the text.
-                            Dim resultadoVenda As Comp.ResultadoExecucao = ProcessarGeracaoVenda(genCod, request.Empresa, request.ObraVenda, request.ModeloVendas, request.ProdutoVenda, request.Comprador, request.ValorTotalVenda, request.DataVenda)
+                            Dim resultadoVenda As Comp.ResultadoExecucao = ProcessarGeracaoVenda(genCod, request.Empresa, request.ObraVenda, request.ModeloVendas, request.ProdutoVenda, infoVendaCarteira.CompradorCarteira_vc, request.ValorTotalVenda, request.DataVenda)
                             Return Ok($"Contrato de cessão de recebíveis de número {genCod} criado." & vbNewLine & h_mensagem & vbNewLine & resultadoVenda.Mensagem)
                         End If
                     Else
@@ -617,7 +629,7 @@ Namespace CessaoRecebiveis
                 .Descricao_vc = request.Descricao,
                 .Empresa_vc = request.Empresa,
                 .DataContrato_vc = request.DataContrato,
-                .CompradorCarteira_vc = request.Comprador,
+                .CompradorCarteira_vc = ObterIdComprador(request.Comprador),
                 .DtInicioVencimento_vc = request.PeriodoParcelas.Inicio,
                 .DtFinalVencimento_vc = request.PeriodoParcelas.Fim,
                 .ObraVenda_vc = request.ObraVenda,
@@ -793,7 +805,7 @@ Namespace CessaoRecebiveis
                 End If
 
                 Dim gerVendCar = New Vendas.GerVendaCarteira
-                Dim venCart As New VendaCarteiraVenda
+                Using venCart As New VendaCarteiraVenda
                 Dim resultadoVenda = gerVendCar.GerarVendaPorModeloVenda(empresa, obraVenda, modeloVenda, dataVenda, comprador, totalVenda, produtoVenda, padraoCobranca)
 
                 If resultadoVenda.Sucesso() Then
@@ -814,6 +826,7 @@ Namespace CessaoRecebiveis
                 Else
                     res.AddMensagem("Ocorreu um erro ao gerar a venda: " & vbNewLine & resultadoVenda.Mensagem.ToString)
                 End If
+                End Using
 
                 Return res
             Catch ex As Exception
