@@ -336,6 +336,10 @@ Namespace Comissao
                     End If
                 Next
 
+                If strMensagemErro = String.Empty AndAlso strConcatenadaProdutoPersonalizacao = String.Empty Then
+                    strMensagemErro = "Informe ao menos um produto dentro da lista."
+                End If
+
                 If strMensagemErro = String.Empty Then
 
                     'RETIRA ULTIMO PIPE
