@@ -119,7 +119,6 @@ Namespace ConfigGerais
         End Function
 
 
-        <AllowAnonymous>
         <Route("ConfigUserBIUAU")>
         Public Function ConfigUserBIUAU(request As ConfigUserBIUAURequest) As IHttpActionResult
             Dim configuracoes As New GerConfiguracoesUAU
@@ -154,7 +153,6 @@ Namespace ConfigGerais
 
         End Function
 
-        <AllowAnonymous>
         <Route("RetornarConfigUsuario")>
         Public Function RetornarConfigUsuario(request As RetornarConfigUsuarioRequest) As IHttpActionResult
             Dim configuracoes As New GerConfiguracoesUAU
@@ -174,7 +172,6 @@ Namespace ConfigGerais
 
         End Function
 
-        <AllowAnonymous>
         <Route("UpdateConfigUsuario")>
         Public Function UpdateConfigUsuario(request As UpdateConfigUsuarioRequest) As IHttpActionResult
             Dim configuracoes As New GerConfiguracoesUAU
