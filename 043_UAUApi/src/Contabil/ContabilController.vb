@@ -167,6 +167,10 @@ Namespace Contabil
         Public Function ListarCategoriasMovFinanceirPorStatus(request As CategMovFinPorStatusRequest) As IHttpActionResult
 
             Try
+                If IsNothing(request) Then
+                    Return ResponseHandler.BadRequest("A requisição não possui dados.")
+                End If
+
                 Dim integraContabil As New CommonsIntegration
 
                 Dim listaCategMovFin As List(Of CategoriaMovimentacaoFinanceiraDTO) =
