@@ -394,7 +394,10 @@ Namespace ContratoMaterialServico
 
                         listaResponse.Add(response)
                     Catch ex As Exception
-                        contratosComErro.AppendLine(item.cod_contrato & ":" & intip.Mensagem)
+                        contratosComErro.AppendLine(item.cod_contrato & ":" & ex.Message)
+                        response.sucesso = False
+                        response.mensagem = ex.Message
+                        listaResponse.Add(response)
                     End Try
                 Next
 
@@ -610,6 +613,7 @@ Namespace ContratoMaterialServico
                         If Not _rstaItens Is Nothing Then
                             If _rstaItens.RecordCount > 0 Then
                                 verifSimulConf = _rstaItens.Fields("Confirmado_temp").Value
+                                _Confitens = (verifSimulConf <> "1")
                                 If _Confitens Then
                                     _ValorSolicitacao = CDbl(_rstaItens.Fields("QtdeCot_temp").Value) * CDbl(_rstaItens.Fields("PrecoOrc_temp").Value)
                                 End If
@@ -623,6 +627,7 @@ Namespace ContratoMaterialServico
                         If Not _rstaItens Is Nothing Then
                             If _rstaItens.RecordCount > 0 Then
                                 verifSimulConf = _rstaItens.Fields("Confirmado_ServTemp").Value
+                                _Confitens = (verifSimulConf <> "1")
                                 If _Confitens Then
                                     _ValorSolicitacao = CDbl(_rstaItens.Fields("QtdeCot_ServTemp").Value) * CDbl(_rstaItens.Fields("PrecoOrc_ServTemp").Value)
                                 End If
@@ -648,7 +653,7 @@ Namespace ContratoMaterialServico
 
                         gerAprov.GerarListaEstruturaDeAprovavao(request.empresa, request.obra,
                                                                 If(CType(gerRequisacao.ConsultarRequisicaoPorChave(request.empresa, request.numeroPedido, request.obra), _RequisicaoCompra).Origem_ReqComp < 3, EnTipoAprovacaoDepto.RequisicaoCompra, EnTipoAprovacaoDepto.AprovarPedidoCompraServio),
-                                                                _ValorSolicitacao)
+                                                                _Val_OrdemTempAux)
                     End If
 
                     estruturaAprovacoes.QtdEstruturaAprovada = resultadoAuxiliar.RecordCount
@@ -670,6 +675,7 @@ Namespace ContratoMaterialServico
                         _CotAprov = _repItens.ConsultarItemPedidoPorChave(request.empresa, request.CodItem, request.NumItemPed, request.numeroPedido, request.obra)
                         If _CotAprov.RowCount > 0 Then
                             _Confitens = _CotAprov.Confirmado_temp
+                            _ValorSolicit = _CotAprov.QtdeCot_temp * _CotAprov.PrecoOrc_temp
                         End If
 
                         If _ValorSolicit = 0 Then
@@ -711,6 +717,7 @@ Namespace ContratoMaterialServico
                         _CotAprov = _repItens.ConsultarItemPedidoDeServicoPorChave(request.empresa, request.numeroPedido, request.obra, request.CodItem)
                         If _CotAprov.RowCount > 0 Then
                             _Confitens = _CotAprov.Confirmado_ServTemp
+                            _ValorSolicit = _CotAprov.QtdeCot_ServTemp * _CotAprov.PrecoOrc_ServTemp
                         End If
 
                         If _ValorSolicit = 0 Then
