@@ -124,6 +124,7 @@ Namespace CorEquipamento
                 objRet = objCorEquipamento.GravarDados(info_dados, request.usuario_logado)
                 If Not objRet.Sucesso Then
                     request.mensagem_retorno = objRet.Mensagem
+                    Return BadRequest(objRet.Mensagem)
                 End If
                 Return Ok(info_dados.Codigo_CorEqu)
 
