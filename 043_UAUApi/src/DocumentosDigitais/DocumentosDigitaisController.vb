@@ -96,9 +96,9 @@ Public Class DocumentosDigitaisController
         Try
             Dim iEnvelopeService = Talledex.UAU.Injector.Clientes.FabricaServicos.CriarInstanciaObjeto(Of Talledex.UAU.DocumentosDigitais.Interfaces.ClickSign.IEnvelopes)()
             Dim Body = Me.Request.Content.ReadAsStringAsync().Result
-            Dim [Event] = Me.Request.Headers().Where(Function(x) x.Key = "Event").FirstOrDefault().Value(0)
-            Dim ContentHmac = Me.Request.Headers().Where(Function(x) x.Key = "Content-Hmac").FirstOrDefault().Value(0)
-            Dim IP = Me.Request.Headers().Where(Function(x) x.Key = "X-Forwarded-For").FirstOrDefault().Value(0)
+            Dim [Event] = Me.Request.Headers().Where(Function(x) x.Key = "Event").FirstOrDefault().Value?.FirstOrDefault()
+            Dim ContentHmac = Me.Request.Headers().Where(Function(x) x.Key = "Content-Hmac").FirstOrDefault().Value?.FirstOrDefault()
+            Dim IP = Me.Request.Headers().Where(Function(x) x.Key = "X-Forwarded-For").FirstOrDefault().Value?.FirstOrDefault()
             If String.IsNullOrEmpty(Body) Then
                 Return ResponseHandler.BadRequest("Não veio nenhum valor no body")
             End If
