@@ -15,6 +15,13 @@ Namespace Espelho
         Public Function BuscaDadosEspelho(request As BuscaDadosEspelhoRequest) As IHttpActionResult
             Dim strCommand As New Text.StringBuilder
             Try
+                If Utilitarios.BloquearInjection(If(request.campos_person, "")) OrElse
+                   Utilitarios.BloquearInjection(If(request.where_campos, "")) OrElse
+                   Utilitarios.BloquearInjection(If(request.status_per, "")) OrElse
+                   Utilitarios.BloquearInjection(If(request.ordena_person, "")) Then
+                    Return ResponseHandler.BadRequest("A condição só permite WHERE simples! Não pode ser usado SELECT ou UPDATE, etc.")
+                End If
+
                 strCommand.Append("SELECT " & request.campos_person & ", ")
                 strCommand.Append("Empresa_unid, Prod_unid, NumPer_unid, Obra_unid, Item_ppl, ")
                 strCommand.Append("Vendido_Unid, Identificador_unid, ")
@@ -247,7 +254,7 @@ Namespace Espelho
                 End If
 
                 For Each list As Models.Espelho.ListValoresUnid In request.campos_custom.ListValoresUnid
-                    If Not (list.CampoCustom.Contains("C") And list.CampoCustom.Contains("_unid")) Then
+                    If Not System.Text.RegularExpressions.Regex.IsMatch(If(list.CampoCustom, ""), "\AC[0-9]+_unid\z") Then
                         Return ResponseHandler.BadRequest("O campo " & list.CampoCustom & " não é válido. Informe apenas campos customizados.", String.Empty)
                     End If
                 Next
