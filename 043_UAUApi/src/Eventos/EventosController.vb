@@ -38,7 +38,7 @@ Namespace Eventos
             Dim GerEventos = New Comp.GerEventos
             Dim response As New List(Of ConsultarLogEventosVendaResponse)
 
-            If IsNothing(request) Then
+            If IsNothing(request) OrElse IsNothing(request.Chave) Then
                 Return ResponseHandler.BadRequest("Os dados estão inconsistentes.")
             End If
 
