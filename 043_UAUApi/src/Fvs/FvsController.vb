@@ -217,7 +217,7 @@ Namespace Fvs
 
                 Dim fvsIntegration As New FvsIntegration()
                 If (request.TipoConsulta = 2) Then
-                    Dim servicosDashboardFg As RetornaServicosResponse = fvsIntegration.RetornaServicosFVS(String.Join(",", request.EmpresasObras.ToArray), request.DtInicio, request.DtFim, request.Servico, request.Page, request.PageSize, request.Usuario)
+                    Dim servicosDashboardFg As RetornaServicosResponse = fvsIntegration.RetornaServicosFVS(If(IsNothing(request.EmpresasObras), "", String.Join(",", request.EmpresasObras.ToArray)), request.DtInicio, request.DtFim, request.Servico, request.Page, request.PageSize, request.Usuario)
                     response = Me.Ok(servicosDashboardFg)
                 Else
                     Dim servicosDashboard As RetornaServicosResponse = fvsIntegration.RetornaServicos(obrasParam, contratosParam, request.DtInicio, request.DtFim, request.Servico, estruturasParam, request.Page, request.PageSize, request.Usuario)
