@@ -15,6 +15,7 @@ Public Class GlobalFilter
     Dim log As LoggingHandler
 
     Public Overrides Sub OnActionExecuting(ByVal actionContext As HttpActionContext)
+        Dim log As LoggingHandler
 
         If UAUADODBUtil.IsCnUauNothing Then
             UAUADODBUtil.Cnuau = UAUADODBUtil.OPENSqlConnection(UAUADODBUtil.CarregarStringConexao(UAUADODBUtil.connStringUtilizar.AppSetting))
@@ -43,7 +44,7 @@ Public Class GlobalFilter
 
         If TokenTalledex IsNot Nothing And TokenIntegracao Is Nothing OrElse (TokenTalledex Is Nothing And TokenIntegracao IsNot Nothing) Then
             'Buscando a ação no controller
-            If ExisteFiltro(actionContext.ControllerContext.ControllerDescriptor.ControllerType.GetMethod(actionContext.ActionDescriptor.ActionName), "AllowAnonymousAttribute") Then
+            If ExisteFiltro(DirectCast(actionContext.ActionDescriptor, ReflectedHttpActionDescriptor).MethodInfo, "AllowAnonymousAttribute") Then
                 unAnonymous = True
                 If TokenIntegracao IsNot Nothing Then
 
@@ -80,7 +81,7 @@ Public Class GlobalFilter
             End If
 
 
-            If unAnonymous = False And ExisteFiltro(actionContext.ControllerContext.ControllerDescriptor.ControllerType.GetMethod(actionContext.ActionDescriptor.ActionName), "Integracao") Then
+            If unAnonymous = False And ExisteFiltro(DirectCast(actionContext.ActionDescriptor, ReflectedHttpActionDescriptor).MethodInfo, "Integracao") Then
                 unIntegracao = True
 
 
@@ -237,7 +238,7 @@ Public Class GlobalFilter
             'Caching / 1= Recupera os dados de Configuração
             dataCache = myCache.GetCache(keyCache)
 
-            log = LoggingHandler.LoggingController()
+            Dim log As LoggingHandler = LoggingHandler.LoggingController()
 
             log.wsNome = myWSArray(myWSArray.Length - 2)
             log.wsMetodo = myWSArray.Last()
