@@ -120,7 +120,7 @@ Namespace IntegracaoSPC
                                                            request.codigo_categoria,
                                                            listaParcelasTitular.ToArray())
 
-                mensagem = resultado.Mensagem.Replace(vbCrLf, "<br />").Replace(vbCr, "<br />").Replace(ControlChars.NewLine, "<br />")
+                mensagem = resultado.Mensagem.Replace(vbCrLf, "<br />").Replace(vbCr, "<br />").Replace(vbLf, "<br />")
                 resultado.LimparMensagem()
                 resultado.Mensagem = mensagem
 
