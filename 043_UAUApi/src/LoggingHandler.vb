@@ -14,6 +14,8 @@ Public Class LoggingHandler
     ''' </summary>
     Private Const QUANT_LOG As Integer = 100
 
+    Private Shared ReadOnly cacheLock As New Object()
+
     <JsonIgnore()>
     Public Property wsBancoTeste As Boolean
 
@@ -113,6 +115,7 @@ Public Class LoggingHandler
             valorByte = cp.CompactarConteudoString(content, Nothing)
 
             '------Efetua o cache----------------
+            SyncLock cacheLock
             Dim cache As New CachingHandler
             Dim listCache As New List(Of Object)
             listCache = cache.GetCache(key)
@@ -136,6 +139,7 @@ Public Class LoggingHandler
                 cache.AddCache(listCache, key, time)
 
             End If
+            End SyncLock
             '--------------------------------------
 
         Catch ex As Exception
