@@ -40,7 +40,7 @@ Namespace Medicao
 
                 If (arrayAdiantamentos IsNot Nothing AndAlso arrayAdiantamentos.Count > 0) Then
 
-                    Dim item = arrayAdiantamentos
+                    For Each item In arrayAdiantamentos
 
                     If (genContrato.ConsultarTipoVinculoContrato(request.codigo_empresa, request.codigo_contrato) = 2) Then
                         If (item("vinculado") > item("valorVincOriginal")) Then
@@ -57,6 +57,7 @@ Namespace Medicao
                         valorVinculado = item("vinculado")
                         adtoMedicao.AdicionarAdiantamento(request.codigo_empresa, request.codigo_contrato, request.codigo_medicao, item("num_AdCont"))
                     End If
+                    Next
                 End If
 
                 sucesso = adtoMedicao.AlterarAdiantamentoMedicao(tipoatualizacao, valorVinculado)
@@ -243,15 +244,16 @@ Namespace Medicao
         Public Function DesaprovarMedicao(request As DesaprovarMedicaoRequest) As IHttpActionResult
             Dim result As New ResultadoExecucao
             Dim genMed As New GerMedicao
+            Dim codigousuario As String = AutenticadorHandler.UsuarioAutenticado()
             Try
                 result.Sucesso = True
-                result = ValidarDesaprovacaoMedicao(request.empresa, request.contrato, request.medicao, request.usuario, request.obra, request.departamento, request.cargo, False, True)
+                result = ValidarDesaprovacaoMedicao(request.empresa, request.contrato, request.medicao, codigousuario, request.obra, request.departamento, request.cargo, False, True)
 
                 If result.Sucesso = False Then
                     Return ResponseHandler.OkResultadoExecusao(result, "")
                 End If
 
-                result = genMed.DesaprovarMedicao(request.empresa, request.contrato, request.medicao, request.obra, request.departamento, request.cargo, request.usuario)
+                result = genMed.DesaprovarMedicao(request.empresa, request.contrato, request.medicao, request.obra, request.departamento, request.cargo, codigousuario)
 
                 Return ResponseHandler.OkResultadoExecusao(result, "")
             Catch ex As Exception
