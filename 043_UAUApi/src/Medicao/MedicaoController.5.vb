@@ -129,6 +129,7 @@ Partial Public Class MedicaoController
             ' City 0 means none was given, so it is not checked.
             If request.NumCidadePrestacaoServ <> 0 AndAlso CType(gerLocalidade.ConsultarCidadeChave(request.NumCidadePrestacaoServ), BusinessEntity).RowCount = 0 Then
                 resultado.Mensagem = "O código do município informado não está cadastrado."
+                resultado.Sucesso = False
                 Return resultado
             End If
 
@@ -246,6 +247,7 @@ Partial Public Class MedicaoController
 
                         If repAdiantamentoCont.RowCount = 0 Then
                             resposta.Mensagem = String.Format("O processo informado <{0}> não está vinculado como adiantamento para o contrato de número {1}.", item.NumeroProcesso, request.NumeroContrato)
+                            resposta.Sucesso = False
                             Return resposta
                         End If
 
