@@ -362,7 +362,8 @@ Namespace Medicao
 
                 'Inserção
                 listaItensMedicao.ForEach(Sub(itemMedicao)
-                                              itemMedicao.Cod_med = request.NumeroMedicao
+                                              itemMedicao.CodMed_Item = request.NumeroMedicao
+                                              listaItensMedicaoContrato.Add(New MedicaoContrato.ItemMedicao With {.ItensMedicaoInfo = itemMedicao})
                                           End Sub)
 
                 executeResult = contMedicao.InserirDadosItensMedicao(request.Empresa, request.NumeroContrato, request.NumeroMedicao, listaItensMedicaoContrato)
