@@ -184,6 +184,7 @@ Partial Public Class MedicaoController
     <SwaggerResponse(HttpStatusCode.InternalServerError, "Ocorreu um erro ao processar sua requisição.", GetType(ResponseHandler))>
     Public Function ConsultarMedicoesPorStatus(ByVal request As ConsultarMedicoesGeradasPorStatusRequest) As IHttpActionResult
         ' The status and login are passed through unchanged.
+        Try
         Dim retorno = (New GerMedicao()).ConsultarMedicoesGeradasPorStatus(request.status_med, request.login_usu).GetDataSet.Tables(0)
 
         Dim retorno2 As New List(Of MedicaoPorStatus)
@@ -214,7 +215,6 @@ Partial Public Class MedicaoController
                             .UF = If(IsDBNull(item("DescUF_cid")), "", item("DescUF_cid"))
                        }).ToList()
 
-        Try
             Return Ok(retorno2)
         Catch ex As Exception
             Return ResponseHandler.ServerError(ex, "")
