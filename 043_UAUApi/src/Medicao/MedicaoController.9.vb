@@ -37,9 +37,9 @@ Namespace Medicao
 
                 listStringEmpObra = String.Join(",", listEmpObra.ToArray)
 
-                Dim lista As List(Of MedicaoDTO) = integration.RetornarMedicoes(request.medicao, request.usuario, 0, "", request.contrato, request.departamento, request.cargo, 1000, listStringEmpObra, CInt(request.tipoConsultaAprovacao), request.numero_dias)
+                Dim lista As List(Of MedicaoDTO) = integration.RetornarMedicoes(request.medicao, AutenticadorHandler.UsuarioAutenticado, 0, "", request.contrato, request.departamento, request.cargo, 1000, listStringEmpObra, CInt(request.tipoConsultaAprovacao), request.numero_dias)
 
-                cGerLogUso.InserirLogUsoMobile(request.usuario, "RetornarMedicoesMultiplasEmpresas", "Lista das medições pendentes de aprovação")
+                cGerLogUso.InserirLogUsoMobile(AutenticadorHandler.UsuarioAutenticado, "RetornarMedicoesMultiplasEmpresas", "Lista das medições pendentes de aprovação")
 
                 Return Ok(lista)
             Catch ex As Exception
@@ -208,6 +208,7 @@ Namespace Medicao
                     cResultadoExecucao = cGerMedicao.DesaprovarMedicoesContrato(med.empresa, CInt(med.contrato), CInt(med.cod_medicao),
                                                                                 med.statusAnteriorMedicao, request.justificativa, AutenticadorHandler.UsuarioAutenticado, "")
                     If Not cResultadoExecucao.Sucesso Then
+                        trx.RollbackTransaction()
                         Return BadRequest(cResultadoExecucao.Mensagem)
                     End If
 
