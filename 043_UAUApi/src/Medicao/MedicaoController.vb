@@ -269,6 +269,7 @@ Partial Public Class MedicaoController
         Try
             res.Sucesso = True
             If Not String.IsNullOrEmpty(request.departamento) AndAlso Not uss.ValidarDepartamentoCargoExisteLotacaoUsuario(request.usuario, request.departamento, request.cargo).Sucesso Then
+                res.Sucesso = False
                 res.Mensagem = "Usuário não pertence ao departamento/cargo informado."
                 Return ResponseHandler.OkResultadoExecusao(res)
             End If
