@@ -66,8 +66,8 @@ Namespace PedidoCompra
                 ' Zero means no lead time is set, so nothing changes.
                 If diasLead = 0 Then Return pedidos
 
-                ' Every order is checked, not only emergencies.
-                For Each itemPed In pedidos.Items
+                ' Only emergency orders are checked.
+                For Each itemPed In listaEmergencia
                     For Each item_itemPed In itemPed.itemsPedidosCompra
                         ' DateDiff counts calendar days from today: with lead 5, delivery six days
                         ' ahead converts, five days ahead stays.
