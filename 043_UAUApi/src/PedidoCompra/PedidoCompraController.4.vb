@@ -403,6 +403,7 @@ Namespace PedidoCompra
 
                 Dim cnsGerCot As New GerCotacao
                 intCont = 0
+                VetAux = System.Array.CreateInstance(GetType(String), 0, 2)
                 Do Until rstSIp.EOF
 
                     dblQtdePend = rstSIp.Fields("Qdade_si").Value
@@ -423,17 +424,17 @@ Namespace PedidoCompra
 
                     'A quantidade pendente é maior ou igual a quantidade solicitada
                     If dblSaldoQtdePend >= dblQtdeSol Then
-                        VetAux = System.Array.CreateInstance(GetType(String), intCont + 1, 2)
+                        VetAux = AumentaVetAux(VetAux, intCont + 1)
                         VetAux(intCont, 0) = dblQtdeSol.ToString
                         VetAux(intCont, 1) = rstSIp.Fields("PlMes_si").Value
                         Exit Do
                     ElseIf dblSaldoQtdePend > 0 Then
-                        VetAux = System.Array.CreateInstance(GetType(String), intCont + 1, 2)
+                        VetAux = AumentaVetAux(VetAux, intCont + 1)
                         VetAux(intCont, 0) = dblSaldoQtdePend.ToString
                         VetAux(intCont, 1) = rstSIp.Fields("PlMes_si").Value
                         intCont += 1
                     ElseIf dblSaldoQtdePend <= 0 Then
-                        VetAux = System.Array.CreateInstance(GetType(String), 0, 2)
+                        VetAux = AumentaVetAux(VetAux, intCont)
                     End If
 
                     If dblSaldoQtdePend <= 0 Then
@@ -450,6 +451,16 @@ Namespace PedidoCompra
             End Try
 
         End Sub
+
+        Private Function AumentaVetAux(vetAnt As System.Array, intLinhas As Integer) As System.Array
+            Dim vetNovo As System.Array = System.Array.CreateInstance(GetType(String), intLinhas, 2)
+            Dim intA As Integer
+            For intA = 0 To Math.Min(vetAnt.GetUpperBound(0), intLinhas - 1)
+                vetNovo.SetValue(vetAnt.GetValue(intA, 0), intA, 0)
+                vetNovo.SetValue(vetAnt.GetValue(intA, 1), intA, 1)
+            Next
+            Return vetNovo
+        End Function
 
     End Class
 End Namespace
