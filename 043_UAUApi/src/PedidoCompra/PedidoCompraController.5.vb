@@ -68,7 +68,7 @@ Partial Public Class PedidoCompraController
     Function ConsultarQuantidadeAprovacaoPedPorEmpresa(ByVal request As ConsultarQuantidadeAprovacaoPedPorEmpresaRequest) As IHttpActionResult
         Try
             Dim servconfig As New GerConfiguracoesUAU
-            Dim quantidadeAprovacoes As Integer = Int(servconfig.ConsultaConfigEmpresa(request.codigo_empresa, "WstrConfirmaCot", ""))
+            Dim quantidadeAprovacoes As Integer = Int(Val(servconfig.ConsultaConfigEmpresa(request.codigo_empresa, "WstrConfirmaCot", "")))
             Return Ok(quantidadeAprovacoes)
         Catch ex As Exception
             Return ResponseHandler.ServerError(ex)
