@@ -225,7 +225,7 @@ Namespace PedidoCompra
                 '*** Garantir que o usuário tem permissão de acessar
                 '******************************************************
 
-                resultado = ger.TestarPermissaoSemAcessoAssistentePedido(GerPedidos.EnumPermAssistPed.Regularizacao, AutenticadorHandler.UsuarioAutenticado(), request.dadosPedido.codigoEmpresa, request.dadosPedido.codigoObra)
+                resultado = ger.TestarPermissaoSemAcessoAssistentePedido(GerPedidos.EnumPermAssistPed.Complemento, AutenticadorHandler.UsuarioAutenticado(), request.dadosPedido.codigoEmpresa, request.dadosPedido.codigoObra)
                 ' Sucesso True from this call means the user is denied access, hence the 400 on
                 ' True.
                 If resultado.Sucesso = True Then
