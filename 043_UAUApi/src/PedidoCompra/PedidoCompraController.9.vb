@@ -127,7 +127,7 @@ Partial Public Class PedidoCompraController
                     ' in the messages, and only when the contract exists.
                     If {1, 15}.Contains(tipoPedido) AndAlso ContratoPl.RowCount > 0 Then
 
-                        ContratoPl = gercontrato.ConsultarVinculosContratoComPL(codigoEmpresa,
+                        Dim vinculosContratoPl As ContratoPl = gercontrato.ConsultarVinculosContratoComPL(codigoEmpresa,
                                                                                numeroContrato,
                                                                                vinculoPlanejamento.produtoPl,
                                                                                vinculoPlanejamento.contratoPl,
@@ -135,7 +135,7 @@ Partial Public Class PedidoCompraController
                                                                                vinculoPlanejamento.servicoPl,
                                                                                vinculoPlanejamento.codigoInsumoPl)
 
-                        If ContratoPl.RowCount > 0 Then
+                        If vinculosContratoPl.RowCount > 0 Then
 
 
                             ' The per-item check applies only when the contract has
@@ -261,7 +261,7 @@ Partial Public Class PedidoCompraController
                     infoTransf = RealizarTransferenciaCustoPedido(infoRequest)
 
                     If infoTransf.ResultadoDaExecucao.Sucesso Then
-                        ItensPedSIList = ConverterInfoVinculoItem(infoTransf)
+                        ItensPedSIList.AddRange(ConverterInfoVinculoItem(infoTransf))
                     Else
                         result.AddMensagem(infoTransf.ResultadoDaExecucao.Mensagem)
                         ' Stops at the first failed transfer. Result is still False from the start
