@@ -45,7 +45,7 @@ Namespace Pessoas
             ' Only updates (cod_pes > 0) are checked against the stored record. A new person skips
             ' the document rules entirely, so atualizarCPF stays False and default addresses are
             ' created.
-            If request.info_pes.cod_pes > 0 Then 'Esta verificação melhora a performance para cadastros de pessoas que não precisam alterar o documento.
+            If request.info_pes IsNot Nothing AndAlso request.info_pes.cod_pes > 0 Then 'Esta verificação melhora a performance para cadastros de pessoas que não precisam alterar o documento.
                 Dim PessoasPorCpf = compConsulta.ConsultarPessoasPorChave(request.info_pes.cod_pes)
                 If PessoasPorCpf.RowCount > 0 Then
                     Dim cadastroAtual As _Pessoas
@@ -117,8 +117,6 @@ Namespace Pessoas
                 Else : infopesendereco.NumEnd_pend = request.info_pesendereco_principal.NumEnd_pend
                 End If
 
-                infopesendereco.NumEnd_pend = request.info_pesendereco_principal.NumEnd_pend
-
                 If request.info_pesendereco_principal.NumLogr_pend Is Nothing Then
                     infopesendereco.SetColumnNull(infopesendereco.ColumnNames.NumLogr_pend)
                 Else : infopesendereco.NumLogr_pend = request.info_pesendereco_principal.NumLogr_pend
@@ -189,8 +187,6 @@ Namespace Pessoas
                 Else : infopesendereco.NumEnd_pend = request.infopesendereco_cobranca.NumEnd_pend
                 End If
 
-                infopesendereco.NumEnd_pend = request.infopesendereco_cobranca.NumEnd_pend
-
                 If request.infopesendereco_cobranca.NumLogr_pend Is Nothing Then
                     infopesendereco.SetColumnNull(infopesendereco.ColumnNames.NumLogr_pend)
                 Else : infopesendereco.NumLogr_pend = request.infopesendereco_cobranca.NumLogr_pend
@@ -227,7 +223,7 @@ Namespace Pessoas
             ' The commercial address is used only when tipo_pes is 0. A missing tipo_pes makes the
             ' comparison Nothing, which If treats as False, so the section is ignored even if
             ' sent.
-            If request.infopesendereco_comercial IsNot Nothing AndAlso request.info_pes.tipo_pes = 0 Then
+            If request.infopesendereco_comercial IsNot Nothing AndAlso request.info_pes?.tipo_pes = 0 Then
                 If infopesendereco Is Nothing Then infopesendereco = New PesEnderecoInfo
                 infopesendereco.Bairro_pend = request.infopesendereco_comercial.Bairro_pend
                 infopesendereco.CEP_pend = request.infopesendereco_comercial.CEP_pend
@@ -258,8 +254,6 @@ Namespace Pessoas
                 Else : infopesendereco.NumEnd_pend = request.infopesendereco_comercial.NumEnd_pend
                 End If
 
-                infopesendereco.NumEnd_pend = request.infopesendereco_comercial.NumEnd_pend
-
                 If request.infopesendereco_comercial.NumLogr_pend Is Nothing Then
                     infopesendereco.SetColumnNull(infopesendereco.ColumnNames.NumLogr_pend)
                 Else : infopesendereco.NumLogr_pend = request.infopesendereco_comercial.NumLogr_pend
@@ -283,7 +277,7 @@ Namespace Pessoas
                 listaPesendereco.Add(infopesendereco)
                 infopesendereco = New PesEnderecoInfo
 
-            ElseIf Not atualizarCPF AndAlso request.info_pes.tipo_pes = 0 Then
+            ElseIf Not atualizarCPF AndAlso request.info_pes?.tipo_pes = 0 Then
                 infopesendereco = New PesEnderecoInfo
                 ' Placeholder commercial address for a new person with tipo_pes 0: Tipo_pend 2 and
                 ' TipoEndEmp_pend 1.
@@ -794,9 +788,9 @@ Namespace Pessoas
 
                 Dim GerObras As New Comp.GerObras
 
-                ' Both codes are required for the link. It is made for CodigoPessoa without
-                ' checking execucao.Sucesso.
-                If _siglaObr <> String.Empty And _siglaEmp > 0 Then
+                ' Both codes are required for the link. It is made for CodigoPessoa only
+                ' when execucao.Sucesso is True.
+                If execucao.Sucesso AndAlso _siglaObr <> String.Empty And _siglaEmp > 0 Then
 
                     GerObras.InserirVinculoObraPessoa(compPessoas.CodigoPessoa, _siglaEmp, _siglaObr)
 
