@@ -257,7 +257,7 @@ Namespace Pessoas
                 Using logAuditoria As New LogAuditoriaLgpd()
                     ' Only positive codes are logged. A request whose code is 0 or below leaves no
                     ' audit entry, even though the query above still ran with it.
-                    If request.codigo_pessoa > 0 Then
+                    If request IsNot Nothing AndAlso request.codigo_pessoa > 0 Then
                         logAuditoria.GravarLog(Talledex.UAU.Seguranca.LGPD.enTipoAcao.Consulta, New TipoContexto().CadastroPessoaAPI, request.codigo_pessoa)
                     End If
 
@@ -309,7 +309,7 @@ Namespace Pessoas
                 Return ResponseHandler.ServerError(ex, "")
             Finally
                 Using logAuditoria As New LogAuditoriaLgpd()
-                    If request.codigo_pessoa > 0 Then
+                    If request IsNot Nothing AndAlso request.codigo_pessoa > 0 Then
                         logAuditoria.GravarLog(Talledex.UAU.Seguranca.LGPD.enTipoAcao.Consulta, New TipoContexto().CadastroPessoaAPI, request.codigo_pessoa)
                     End If
 
@@ -358,7 +358,7 @@ Namespace Pessoas
                 Return ResponseHandler.ServerError(ex, "")
             Finally
                 Using logAuditoria As New LogAuditoriaLgpd()
-                    If request.codigoPessoa > 0 Then
+                    If request IsNot Nothing AndAlso request.codigoPessoa > 0 Then
                         logAuditoria.GravarLog(Talledex.UAU.Seguranca.LGPD.enTipoAcao.Consulta, New TipoContexto().CadastroPessoaAPI, request.codigoPessoa)
                     End If
 
@@ -406,7 +406,7 @@ Namespace Pessoas
                 Return ResponseHandler.ServerError(ex, "")
             Finally
                 Using logAuditoria As New LogAuditoriaLgpd()
-                    If request.codigoPessoa > 0 Then
+                    If request IsNot Nothing AndAlso request.codigoPessoa > 0 Then
                         logAuditoria.GravarLog(Talledex.UAU.Seguranca.LGPD.enTipoAcao.Consulta, New TipoContexto().CadastroPessoaAPI, request.codigoPessoa)
                     End If
 
