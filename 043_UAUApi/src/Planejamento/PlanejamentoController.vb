@@ -300,7 +300,7 @@ Namespace Planejamento
 
                     Dim index As Integer = listaInsumos.FindIndex(Function(x) x.Empresa_ins = ins.Empresa AndAlso x.Obra_ins = ins.Obra AndAlso x.Cod_ins = ins.Insumo)
 
-                    If compinsInfo.RowCount <> 0 Then
+                    If index >= 0 Then
                         G1G2 = listaInsumos.Item(index).G1G2_ins
                         tipoInsumo = listaInsumos.Item(index).Tipo_ins
                     Else
@@ -613,7 +613,7 @@ Namespace Planejamento
                         Continue For
                     End If
 
-                    If String.IsNullOrEmpty(ins.Insumo) OrElse ins.Insumo.Trim = "" Then
+                    If String.IsNullOrEmpty(ins.MesPl) OrElse ins.MesPl.Trim = "" Then
                         If Not resultado.Mensagem.Contains("O mês de planejamento deve ser informado. " & chavePl) Then
                             resultado.AddMensagem("O mês de planejamento deve ser informado. " & chavePl)
                         End If
@@ -974,6 +974,10 @@ Namespace Planejamento
                     chaveServicos += String.Format("{0}|{1}|{2}|{3}|{4}|{5}|{6}|{7},", ins.Empresa, ins.Obra, ins.Produto, ins.Contrato, ins.Item, ins.Servico, ins.Insumo, CDate(ins.MesPl).ToString("dd/MM/yyyy"))
                 Next
 
+                If chaveServicos = String.Empty Then
+                    Return Me.Ok(retornoSaldoSIList)
+                End If
+
                 chaveServicos = chaveServicos.Remove(chaveServicos.Length - 1, 1)
 
                 sipend = classe.ConsultarSiPendDetalhado(chaveServicos)
@@ -1152,7 +1156,7 @@ Namespace Planejamento
         <SwaggerResponse(HttpStatusCode.BadRequest, "Não foi possível realizar sua requisição.", GetType(ResponseHandler))>
         <SwaggerResponse(HttpStatusCode.InternalServerError, "Ocorreu um erro ao processar sua requisição.", GetType(ResponseHandler))>
         Function AprovarSolicitacaoPlanejamento(request As AprovarSolicitacaoPlanejamentoRequest) As IHttpActionResult
-            Dim classeEfetivarSolicitacao As New EfetivarAprovacaoPlanejamento(request.Usuario, "R$")
+            Dim classeEfetivarSolicitacao As New EfetivarAprovacaoPlanejamento(UCase(UsuarioAutenticado()), "R$")
             Dim resultado = New Talledex.UAU.Comp.ResultadoExecucao
 
             Try
@@ -1385,7 +1389,7 @@ Namespace Planejamento
                     End If
 
                 Catch ex As Exception
-                    resultado.Mensagem = "Não existe serviço planejado para o código externo informado, verifique."
+                    Throw
                 End Try
 
                 Return ResponseHandler.OkResultadoExecusao(resultado)
@@ -1417,7 +1421,7 @@ Namespace Planejamento
                     End If
 
                 Catch ex As Exception
-                    resultado.Mensagem = "Não existe serviço planejado para os parâmetros informados, verifique."
+                    Throw
                 End Try
 
                 Return ResponseHandler.OkResultadoExecusao(resultado)
