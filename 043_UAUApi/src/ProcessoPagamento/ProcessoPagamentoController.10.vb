@@ -59,7 +59,7 @@ Namespace ProcessoPagamento
                         itProcInfo.NumCotProc_Item = -2
                     End If
                     If String.IsNullOrEmpty(itemProc.Quantidade) Then
-                        itProcInfo.SetColumnNull(itProcInfo.ColumnNames.NumCotProc_Item)
+                        itProcInfo.SetColumnNull(itProcInfo.ColumnNames.QtdeProc_Item)
                     Else
                         itProcInfo.QtdeProc_Item = itemProc.Quantidade
                     End If
@@ -94,6 +94,7 @@ Namespace ProcessoPagamento
                         ' desconto must not be Nothing whenever an item has planning links, or Sum
                         ' throws.
                         descontoProc = desconto.Sum(Function(f) f.Valor_acd)
+                        diferencaDesconto = 0
                         For Each vnc In itemProc.VinculoPL
                             itemProcSIInfo = New Talledex.UAU.Repositorio.ItemProcSIInfo
                             itemProcSIInfo.Empresa_itsi = processoPgto.Empresa
