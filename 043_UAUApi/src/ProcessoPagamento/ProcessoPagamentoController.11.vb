@@ -163,6 +163,13 @@ Namespace ProcessoPagamento
                 Dim lstListaResultadoAux As New List(Of ResultadoExecucaoResponse)
                 Dim lstListaParcAux As New List(Of Models.ProcessoPagamento.DVQParcelas)
 
+                Dim pObrasAcesso As New GerObras
+                For Each itemAcesso In request.parcelas
+                    If Not pObrasAcesso.VerificarUsuarioAcessoNaObra(request.usuario, itemAcesso.codigo_empresa, itemAcesso.codigo_obra).Sucesso Then
+                        Return ResponseHandler.BadRequest("O usuário " & request.usuario & " não tem acesso a empresa e obra " & itemAcesso.codigo_empresa & " - " & itemAcesso.codigo_obra & ", ou a obra não existe.", "")
+                    End If
+                Next
+
                 If (request.dvq.ToUpper().Equals("D") Or request.dvq.ToUpper().Equals("V") Or request.dvq.ToUpper().Equals("Q")) Then
                     Parallel.ForEach(request.parcelas, Sub(item)
                                                            Dim gerenciador As New Talledex.UAU.Comp.GerProcessoPagamento
