@@ -1286,9 +1286,9 @@ Namespace ProcessoPagamento
                             Return Retorno
                         End If
 
-                        ' Only request values are passed here. The stored bank, account and types
-                        ' are not used as fallbacks.
-                        Retorno = ValidaDadosPagamentoParaAceitarPixCopiaCola(processo.Parcela.Banco, processo.Parcela.Conta, processo.Parcela.TipoEmissao, processo.Parcela.FormaPagamento, processo.Parcela.TipoPagamento)
+                        ' Each payment field falls back to the stored value when the request
+                        ' omits it.
+                        Retorno = ValidaDadosPagamentoParaAceitarPixCopiaCola(If(Not IsNothing(processo.Parcela.Banco), processo.Parcela.Banco, repParc_Proc.BanContParc_proc), If(Not IsNothing(processo.Parcela.Conta), processo.Parcela.Conta, repParc_Proc.Conta_Proc), If(Not IsNothing(processo.Parcela.TipoEmissao), processo.Parcela.TipoEmissao, repParc_Proc.TipoChq_Proc), If(Not IsNothing(processo.Parcela.FormaPagamento), processo.Parcela.FormaPagamento, repParc_Proc.TipopagParc_proc), If(Not IsNothing(processo.Parcela.TipoPagamento), processo.Parcela.TipoPagamento, repParc_Proc.StatusBoleto_Proc))
                         If Retorno.Sucesso = False Then
                             transMgr.RollbackTransaction()
                             Return Retorno
@@ -1568,9 +1568,9 @@ Namespace ProcessoPagamento
                             ' Changing the index without sending a start date needs a stored start
                             ' date that is neither null nor Date.MinValue.
                             If processo.Parcela.DataInicioReajuste Is Nothing And (Not String.IsNullOrEmpty(processo.Parcela.IndiceReajuste)) AndAlso (
-                                    IsDBNull(repParc_Proc.DataInicioCorrecao_Proc) Or (repParc_Proc.DataInicioCorrecao_Proc = Date.MinValue)
+                                    IsDBNull(repParc_Proc.GetColumn("DataInicioCorrecao_Proc")) OrElse (repParc_Proc.DataInicioCorrecao_Proc = Date.MinValue)
                                     ) Then
-                                Retorno.AddMensagem($"{mensagemErroCodigoBarra}A data de índice reajuste não foi preenchida ou está inválida.")
+                                Retorno.AddMensagem("A data de índice reajuste não foi preenchida ou está inválida.")
                                 Retorno.Sucesso = False
                                 transMgr.RollbackTransaction()
 
@@ -1616,7 +1616,7 @@ Namespace ProcessoPagamento
 
                             ElseIf (Not IsNothing(processo.Parcela.DataInicioReajuste) And String.IsNullOrEmpty(processo.Parcela.IndiceReajuste) And IsDBNull(repParc_Proc.IndiceReajuste_proc)) Then
 
-                                Retorno.AddMensagem($"{mensagemErroCodigoBarra}O índice de reajuste não foi preenchida ou está inválido.")
+                                Retorno.AddMensagem("O índice de reajuste não foi preenchida ou está inválido.")
                                 Retorno.Sucesso = False
                                 transMgr.RollbackTransaction()
 
