@@ -334,7 +334,7 @@ Namespace ProcessoPagamento
                 ' Codes are wrapped in slashes before InStr so only whole codes match: form 3
                 ' searches for "/3/" and does not match "/30/". Comparison is exact text, so "030"
                 ' or " 30" fail.
-                If InStr("/30/31/4/29/35/91/13/19/16/17/21/22/23/24/", $"/{formaPagamento}/") <> 0 Then
+                If InStr("/30/31/4/04/29/35/91/13/19/16/17/21/22/23/24/", $"/{formaPagamento}/") <> 0 Then
 
                     '--- Validação 4: Verifica se o Tipo de Pagamento corresponde ao uso do código de Barras
                     If Not String.IsNullOrEmpty(tipoPagamento) Then
@@ -360,7 +360,7 @@ Namespace ProcessoPagamento
                                     End If
 
                                 Case "20", "98" ' Pagamento de Impostos e Tributos (Darf, Sefip) e de Tributo por código de barras (Ex: [Carnê de IPTU], [Carnê de IPVA] etc...)
-                                    If InStr("/04/13/30/31/", $"/{formaPagamento}/") = 0 Then
+                                    If InStr("/4/04/13/30/31/", $"/{formaPagamento}/") = 0 Then
                                         resultado.Sucesso = False
                                         resultado.CampoValidado = 0
                                         resultado.Mensagem = $"O Tipo de Pagamento [{tipoPagamento}] não corresponde a Forma de Pagamento [{formaPagamento}]."
