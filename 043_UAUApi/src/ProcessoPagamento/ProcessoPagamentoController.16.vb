@@ -357,9 +357,10 @@ Namespace ProcessoPagamento
 
                     ' Verifica se o número de casas decimais é maior que 6
                     Dim valorString As String = request.Valor.ToString()
-                    ' Decimal places are counted on the raw text split at ".". "10.1234567" has 7
-                    ' places and is rejected. Text with a comma as separator is not split here.
-                    Dim partesValor() As String = valorString.Split("."c)
+                    ' Decimal places are counted on the raw text split at the current culture's
+                    ' decimal separator, the same one used by the parse above. "10.1234567" has 7
+                    ' places and is rejected on a culture that uses ".".
+                    Dim partesValor() As String = valorString.Split(New String() {System.Globalization.CultureInfo.CurrentCulture.NumberFormat.NumberDecimalSeparator}, System.StringSplitOptions.None)
 
                     If partesValor.Length > 1 AndAlso partesValor(1).Length > 6 Then
                         Return ResponseHandler.BadRequest("O valor possui mais de 6 casas decimais. Por favor, ajuste o valor.")
