@@ -100,7 +100,9 @@ Namespace ProcessoPagamento
 
                 Parallel.ForEach(obras, Sub(obra)
                                             ' Se o usu&aacute;rio tiver acesso, adiciona a obra a lista ###
-                                            obrasUsuario.Add(obra)
+                                            SyncLock obrasUsuario
+                                                obrasUsuario.Add(obra)
+                                            End SyncLock
                                         End Sub)
 
                 ' retorna lista ###
@@ -325,9 +327,11 @@ Namespace ProcessoPagamento
                                                              request.usuario, parcela.codigo_empresa, parcela.codigo_obra,
                                                              meuu_tag, "") Then
 
-                                         total += 1
+                                         System.Threading.Interlocked.Increment(total)
                                      Else
-                                         lista.Add($"Processo: {parcela.numero_processo}, Parcela {parcela.numero_parcela} não foi {IIf(request.aprovar, "aprovado", "desaprovado")}.")
+                                         SyncLock lista
+                                             lista.Add($"Processo: {parcela.numero_processo}, Parcela {parcela.numero_parcela} não foi {IIf(request.aprovar, "aprovado", "desaprovado")}.")
+                                         End SyncLock
                                      End If
                                  End Sub)
 
