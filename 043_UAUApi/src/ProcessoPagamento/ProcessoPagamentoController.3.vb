@@ -91,6 +91,7 @@ Namespace ProcessoPagamento
             Const tentativasPadroes = 3
             Dim tentativas As Integer = 0
             Dim iniciouTransacao As Boolean
+            Dim confirmouTransacao As Boolean
             Dim transMgr As TransactionMgr = Nothing
             While True
                 Try
@@ -384,6 +385,8 @@ Namespace ProcessoPagamento
                         ' The commit happens before the read-back, so the query below sees the
                         ' saved process. A failure after this point can no longer be rolled back.
                         transMgr.CommitTransaction()
+                        iniciouTransacao = False
+                        confirmouTransacao = True
                         ' Numeric parts are zero-padded to five digits. For example, company 1 and
                         ' process 42 give "00001" and "00042", in the key format that
                         ' ConsultarProcessosPagamento searches by.
@@ -413,7 +416,7 @@ Namespace ProcessoPagamento
                     ' Only deadlock errors are retried, matched case-insensitively on the message
                     ' text. With a limit of 3, the body runs at most four times: the first attempt
                     ' plus three retries.
-                    If ex.Message.ToLower().Contains("deadlocked".ToLower()) AndAlso tentativas < tentativasPadroes Then
+                    If ex.Message.ToLower().Contains("deadlocked".ToLower()) AndAlso tentativas < tentativasPadroes AndAlso Not confirmouTransacao Then
 
                         tentativas = tentativas + 1
                         ' The wait grows as 3^n * 100 ms, so the three retries wait 300, 900 and
