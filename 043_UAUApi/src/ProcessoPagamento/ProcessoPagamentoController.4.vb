@@ -133,7 +133,7 @@ Namespace ProcessoPagamento
 
                 ' ObservacoesPp is overwritten with the current date and time, whatever the
                 ' general fill put there.
-                processoPagamentoRequest.ObservacoesPp = dataCorrente.ToString("dd/MM/yy hh:mm")
+                processoPagamentoRequest.ObservacoesPp = dataCorrente.ToString("dd/MM/yy HH:mm")
 
                 objProcessoComp = PreencherInfoProcessoPagamento(processoPagamentoRequest, usuarioAutenticado, False)
 
@@ -264,10 +264,10 @@ Namespace ProcessoPagamento
                                 ' padded before comparing. For example, Banco "1" becomes "001"
                                 ' and Conta "12345" becomes "0012345". The convênio is padded to
                                 ' 18 digits.
-                                If resultadoDaCai.Exists(Function(element) (element.NumeroBanco = parcela.Banco.PadLeft(3, "0") And element.NumeroConta = parcela.Conta.PadLeft(7, "0"))) Then
+                                If resultadoDaCai.Exists(Function(element) (element.NumeroBanco = parcela.Banco.PadLeft(3, "0") And element.NumeroConta = If(parcela.Conta, "").PadLeft(7, "0"))) Then
                                     If Not String.IsNullOrEmpty(parcela.Convenio) Then
                                         If Not resultadoDaCai.Exists(Function(element) (element.NumeroBanco = parcela.Banco.PadLeft(3, "0") And
-                                                                                                            element.NumeroConta = parcela.Conta.PadLeft(7, "0") And
+                                                                                                            element.NumeroConta = If(parcela.Conta, "").PadLeft(7, "0") And
                                                                                                             element.CodigoConvenio = parcela.Convenio.PadLeft(18, "0"))) Then
 
                                             resultado.AddMensagem("O convênio " & parcela.Convenio & " não está cadastrado para a conta: " & parcela.Conta & " e empresa: " & processoRequest.Empresa)
