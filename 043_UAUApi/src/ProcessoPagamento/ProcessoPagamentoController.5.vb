@@ -348,7 +348,7 @@ Namespace ProcessoPagamento
 
         ''' <summary>
         ''' Rejects due-date entries with a sequence above the instalment count, a date earlier than
-        ''' now, or a sequence that appears more than once. The first failing rule is the only
+        ''' today, or a sequence that appears more than once. The first failing rule is the only
         ''' message returned.
         ''' </summary>
         Private Function ValidarListaDataVencimentoParcela(listaDataVencimento As List(Of DataVencimentoParcelaManutencaoRequest), quantidadeParcela As Integer) As Talledex.UAU.Comp.ResultadoExecucao
@@ -370,9 +370,9 @@ Namespace ProcessoPagamento
                     Return mResultado
                 End If
 
-                ' The comparison includes the current time, so a date given for today without a
-                ' time part is earlier than now and is rejected.
-                If listaDataVencimento.FindAll(Function(x) x.dataVencimento < DateTime.Now).Count > 0 Then
+                ' The comparison uses the current date without its time part, so a date given
+                ' for today is accepted.
+                If listaDataVencimento.FindAll(Function(x) x.dataVencimento < DateTime.Today).Count > 0 Then
                     mResultado.Sucesso = False
                     mResultado.AddMensagem("A lista de data de vencimento não pode conter data de vencimento inferior a data atual.")
                     Return mResultado
