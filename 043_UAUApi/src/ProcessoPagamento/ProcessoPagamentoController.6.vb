@@ -36,6 +36,7 @@ Namespace ProcessoPagamento
                 ' Returns before any database lookup when no installment is given.
                 If processoRequest.listaParcelasManutencao.Count = 0 Then
                     result.AddMensagem("Nenhuma parcela foi informada para manutenção.")
+                    result.Sucesso = False
                     Return result
                 End If
 
@@ -390,8 +391,10 @@ Namespace ProcessoPagamento
 
                     ' Written back into the request so that the fiscal document, item and
                     ' purchase-order fills below see the stored site code.
-                    dadosProc.Obra_Proc = obraRet.Cod_obr
-                    processoRequest.Obra = obraRet.Cod_obr
+                    If Not obraRet.DefaultView.EOF Then
+                        dadosProc.Obra_Proc = obraRet.Cod_obr
+                        processoRequest.Obra = obraRet.Cod_obr
+                    End If
 
                     dadosProc.Contrato_Proc = 0
                     dadosProc.Anexos_proc = 0
@@ -426,7 +429,7 @@ Namespace ProcessoPagamento
                     lseqProcVin = If(newProcessoPagamento.DadosProcParam.IsColumnNull("NumCsf_ProcPar"), 0, newProcessoPagamento.DadosProcParam.NumCsf_ProcPar)
 
                     ' Receives the discount count as well as the upper-cased user.
-                    newProcessoPagamento.ListaProcessoVinculado = MontarDadosProcessoVinculado(processoRequest, usuario.ToUpper(), lseqProcVin, newProcessoPagamento.listaAcrescDesc.Count)
+                    newProcessoPagamento.ListaProcessoVinculado = MontarDadosProcessoVinculado(processoRequest, If(String.IsNullOrEmpty(usuario), usuario, usuario.ToUpper()), lseqProcVin, newProcessoPagamento.listaAcrescDesc.Count)
                 End If
 
                 Return newProcessoPagamento
