@@ -150,7 +150,7 @@ Namespace ProcessoPagamento
                 End If
 
                 If (String.IsNullOrEmpty(processoPgto.Parametro.TipoJuros)) Then
-                    infoProcPar.SetColumnNull(infoProcPar.ColumnNames().PorcMulta_ProcPar)
+                    infoProcPar.SetColumnNull(infoProcPar.ColumnNames().TipoJuro_ProcPar)
                 Else
                     infoProcPar.TipoJuro_ProcPar = processoPgto.Parametro.TipoJuros
                 End If
