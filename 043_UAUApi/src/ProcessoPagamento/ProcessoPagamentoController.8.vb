@@ -48,6 +48,8 @@ Namespace ProcessoPagamento
                         Dim i As Integer = 0
                         For Each itemDados In parcelas
                             infoParcProc = New Parc_ProcInfo
+                            formaPagto = String.Empty
+                            codigoTipoPgto = 0
                             infoParcProc.Empresa_proc = processoPgto.Empresa
                             infoParcProc.Obra_Proc = processoPgto.Obra
                             ' Installment numbers are 1-based positions in the request list.
