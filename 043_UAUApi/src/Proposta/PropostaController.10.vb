@@ -54,11 +54,11 @@ Namespace Proposta
                         .valorParcela = propModeloParc.DefaultView.Fields("Valor_pmp").Value
                     End If
 
-                    If Not IsDBNull(propModeloParc.DefaultView.Fields("Valor_pmp").Value) Then
+                    If Not IsDBNull(propModeloParc.DefaultView.Fields("Valor_pmp").Value) AndAlso Not IsDBNull(propModeloParc.DefaultView.Fields("NumParc_pmp").Value) Then
                         ' Total is the per-installment value times the installment count, passed
-                        ' to ArredN with 2 decimals. For example, 150.25 × 12 gives 1803.00. Only
-                        ' Valor_pmp is checked here, so a row with a value but no count reaches
-                        ' the multiplication.
+                        ' to ArredN with 2 decimals. For example, 150.25 × 12 gives 1803.00. Both
+                        ' Valor_pmp and NumParc_pmp are checked here, so a row with a value but no
+                        ' count leaves the total unset.
                         .valorTotalParcela = MetodosGerais.ArredN(propModeloParc.DefaultView.Fields("Valor_pmp").Value * propModeloParc.DefaultView.Fields("NumParc_pmp").Value, 2)
                     End If
                     If Not IsDBNull(propModeloParc.DefaultView.Fields("PorcParc_pmp").Value) Then
