@@ -47,8 +47,8 @@ Namespace Proposta
 						If (Not IsDBNull(propParamParc.DefaultView.Fields("Valor_plp").Value)) Then .valorParcela = CType(propParamParc.DefaultView.Fields("Valor_plp").Value, Double)
 						' Group total is the installment value times the installment count,
 						' rounded to two places. For example, 333.333 × 3 = 999.999, which becomes
-						' 1000.00. Only Valor_plp is checked for DBNull here.
-						If (Not IsDBNull(propParamParc.DefaultView.Fields("Valor_plp").Value)) Then .valorTotalParcela = MetodosGerais.ArredN(CType(propParamParc.DefaultView.Fields("Valor_plp").Value * propParamParc.DefaultView.Fields("NumParc_plp").Value, Double), 2)
+						' 1000.00. Both Valor_plp and NumParc_plp are checked for DBNull here.
+						If (Not IsDBNull(propParamParc.DefaultView.Fields("Valor_plp").Value)) AndAlso (Not IsDBNull(propParamParc.DefaultView.Fields("NumParc_plp").Value)) Then .valorTotalParcela = MetodosGerais.ArredN(CType(propParamParc.DefaultView.Fields("Valor_plp").Value * propParamParc.DefaultView.Fields("NumParc_plp").Value, Double), 2)
 						If (Not IsDBNull(propParamParc.DefaultView.Fields("PorcJuros_plp").Value)) Then .juros = CType(propParamParc.DefaultView.Fields("PorcJuros_plp").Value, Double)
 						If (Not IsDBNull(propParamParc.DefaultView.Fields("CodTv_plp").Value)) Then .frequencia = CType(propParamParc.DefaultView.Fields("CodTv_plp").Value, String)
 						If (Not IsDBNull(propParamParc.DefaultView.Fields("IdxReaj_plp").Value)) Then .reajuste = CType(propParamParc.DefaultView.Fields("IdxReaj_plp").Value, String)
