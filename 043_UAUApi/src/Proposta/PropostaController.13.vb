@@ -391,6 +391,11 @@ Partial Public Class PropostaController
 
         Catch ex As Exception
             Throw
+        Finally
+            If rel IsNot Nothing Then
+                rel.Dispose()
+            End If
+            ms.Dispose()
         End Try
     End Function
 #End Region
