@@ -173,7 +173,7 @@ Namespace Proposta
                 For Each parcela In dtoRecebimento.Parcelas
                     numParcGers += parcela.NumParcGer & ","
                 Next
-                numParcGers = numParcGers.Remove(numParcGers.Length - 1)
+                If numParcGers.Length > 0 Then numParcGers = numParcGers.Remove(numParcGers.Length - 1)
 
                 ' Parcels are grouped by contract number, and more than one group is rejected. An
                 ' empty parcel list forms no groups and passes this check.
