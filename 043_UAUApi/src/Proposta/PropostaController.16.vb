@@ -224,6 +224,10 @@ Partial Public Class PropostaController
         Dim propostaVendaClient = New Talledex.UAU.Repositorio.PropostaVenda()
         Dim gerenciadorVendas = New Talledex.UAU.Comp.GerVenda()
         Try
+            Dim validadePermissao As Seguranca.ValidadePermissao = New GerPermissoes().UsuarioPossuiPermissao(UCase(AutenticadorHandler.UsuarioAutenticado()), "CRPROPOSTAVENDA", EnumPermissaoUAU.Leitura)
+            If Not validadePermissao.TemPermissao Then
+                Return ResponseHandler.NaoAutorizado(validadePermissao.MensValidacao, "")
+            End If
             listSolicitacao = propostaVendaClient.ToList(Of SolicitacaoPropostaVendaModel)(gerenciadorVendas.ConsultaPropostaVenda(params.Empresa.ToString() & "|" & params.Obra, params.NumeroProposta))
             Return Ok(listSolicitacao)
 
@@ -239,6 +243,10 @@ Partial Public Class PropostaController
         Dim propostaVendaClient = New Talledex.UAU.Repositorio.PropostaVenda()
         Dim gerenciadorVendas = New Talledex.UAU.Comp.GerVenda()
         Try
+            Dim validadePermissao As Seguranca.ValidadePermissao = New GerPermissoes().UsuarioPossuiPermissao(UCase(AutenticadorHandler.UsuarioAutenticado()), "CRPROPOSTAVENDA", EnumPermissaoUAU.Leitura)
+            If Not validadePermissao.TemPermissao Then
+                Return ResponseHandler.NaoAutorizado(validadePermissao.MensValidacao, "")
+            End If
             listReturn = propostaVendaClient.ToList(Of SolicitacaoParametro)(gerenciadorVendas.ConsultaParametrosPropostaVenda(params.NumeroProposta))
             Return Ok(listReturn)
 
