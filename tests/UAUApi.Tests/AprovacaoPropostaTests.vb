@@ -137,4 +137,18 @@ Public Class AprovacaoPropostaTests
         Assert.Equal("2 3 TESTES", Situacao(32724))
         Assert.Equal("4 0 -", Situacao(32725))
     End Sub
+
+    ''' <summary>A list of approvals sent for a login without the right to approve proposals is refused for that proposal, which stays active and unapproved.</summary>
+    <Fact>
+    Public Sub ListaDeAprovacoesRecusadaSemDireitoDeAprovar()
+        PropostaAtiva(32726)
+        api.Executar("INSERT INTO Usuarios (Login_usr, Nome_usr) VALUES ('APV32726', 'Aprovador')")
+        api.Executar("INSERT INTO UsrProg (User_up, Prog_up, Atrib_up) VALUES ('APV32726', 'CRPROPOSTAVENDA', 18)")
+
+        Dim resultados = JArray.Parse(api.Postar("Proposta/AprovarListaSolicitacoesPropVenda",
+            JsonConvert.SerializeObject(New With {.solicitacoes = {Aprovacao(32726, "APV32726")}})))
+        Assert.Equal("False", $"{resultados(0)("sucesso")}")
+        Assert.Contains("Você não tem permissão para: Autorização/Aprovação", CStr(resultados(0)("mensagem")))
+        Assert.Equal("1 0 -", Situacao(32726))
+    End Sub
 End Class

@@ -121,8 +121,21 @@ Namespace Proposta
 
 
             Dim objPropostaNegocios = New GerPropostaVenda
+            Dim permissoes As New GerPermissoes()
 
             For Each solicitacao In params.solicitacoes
+                Dim valida As ValidadePermissao = permissoes.UsuarioPossuiPermissao(solicitacao.UsuarioLogin, CShort(solicitacao.Empresa), solicitacao.Obra, "CRPROPOSTAVENDA", EnumPermissaoUAU.AprovarPropostas)
+                If valida.TemPermissao Then
+                    valida = permissoes.UsuarioPossuiPermissao(solicitacao.UsuarioLogin, CShort(solicitacao.Empresa), solicitacao.Obra, "CRPROPOSTAVENDA", EnumPermissaoUAU.SalvarProposta)
+                End If
+                If Not valida.TemPermissao Then
+                    Dim resNegado = New Talledex.UAU.Comp.ResultadoExecucaoResponse
+                    resNegado.sucesso = False
+                    resNegado.mensagem = valida.MensValidacao
+                    listaResExecucao.Add(resNegado)
+                    Continue For
+                End If
+
                 Dim resGravarProposta = New ResultadoExecucao
                 resGravarProposta = objPropostaNegocios.GravarPropostaVenda(solicitacao.NumeroProposta, solicitacao.UsuarioLogin, solicitacao.NumComissao, solicitacao.PlanoIndexador)
 
