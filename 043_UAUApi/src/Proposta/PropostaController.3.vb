@@ -175,7 +175,7 @@ Namespace Proposta
 
                     ' Commissions and their installment plan are checked against each other before
                     ' the proposal itself is validated.
-                    mensagemResultado = ValidaComissaoParcelamento(propostaComissao, propostaComissaoParc)
+                    If Not IsNothing(propostaComissao) Then mensagemResultado = ValidaComissaoParcelamento(propostaComissao, propostaComissaoParc)
                     If Not String.IsNullOrEmpty(mensagemResultado) Then
                         Return BadRequest(mensagemResultado)
                     End If
@@ -254,7 +254,7 @@ Namespace Proposta
                 If Not IsNothing(request.propostaComissao) Then
                     ' The extra commission-generation check runs only when the commission table
                     ' actually has rows.
-                    If propostaComissao.DefaultView.RecordCount > 0 Then
+                    If Not IsNothing(propostaComissao) AndAlso propostaComissao.DefaultView.RecordCount > 0 Then
                         Using oComissao As New GerComissoes
                             mensagemResultado = oComissao.ValidarGeracaoComissoesProposta(propostaVenda, propostaComissao, propostaComissaoParc, propostaParcela)
                             If Not String.IsNullOrEmpty(mensagemResultado) Then
