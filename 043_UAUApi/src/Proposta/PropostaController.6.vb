@@ -167,10 +167,12 @@ Namespace Proposta
                     ' Rows with a nonzero key keep it as both number and origin. Only new rows
                     ' (key 0) advance the counter, so stored keys never use up a new number.
                     If parcelaGerada.chaveParcelaGerada = 0 Then
-                        ' With nothing stored yet, every new row gets number 1 and Origem_ppar is
-                        ' not set.
+                        ' With nothing stored yet, new rows are numbered 1, 2, 3... in order and
+                        ' Origem_ppar takes the same number.
                         If rstUltimaParcela.EOF Then
-                            propostaParcelasGeradasInfo.NumParcGer_ppar = 1
+                            ultimaParcela = ultimaParcela + 1
+                            propostaParcelasGeradasInfo.NumParcGer_ppar = ultimaParcela
+                            propostaParcelasGeradasInfo.Origem_ppar = propostaParcelasGeradasInfo.NumParcGer_ppar
                         Else
                             ultimaParcela = ultimaParcela + 1
                             ' The base is the first row's NumParcGer_ppar, read once before the
