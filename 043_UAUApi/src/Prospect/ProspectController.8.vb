@@ -28,17 +28,16 @@ Namespace Prospect
             Dim grauParentescoDados As New Talledex.UAU.Repositorio.GrauParentesco
             Dim grauParentescoInfo As New GrauParentescoCodDescricao
             Dim objComp As New Talledex.UAU.Comp.GerProspect
-            ' A code of zero or less returns a non-empty Nome, so callers that treat an empty Nome
-            ' as "not found" accept it as a valid kinship degree.
-            If request.Codigo <= 0 Then
+            ' A code of zero or less, or one above 32767, is not registered: Codigo is left empty and
+            ' Nome says so.
+            If request.Codigo <= 0 OrElse request.Codigo > Short.MaxValue Then
                 grauParentescoInfo.Codigo = String.Empty
                 grauParentescoInfo.Nome = "Valor não cadastrado"
             Else
-                ' CShort throws OverflowException for codes above 32767; in the endpoint this
-                ' escapes as an unhandled exception.
+                ' Codes above 32767 are handled above, so CShort does not overflow here.
                 grauParentescoDados = objComp.ConsultarGrauParentescoPorChave(CShort(request.Codigo))
-                ' EOF means no row for the code; both fields are left empty, which is the signal
-                ' ValidaListaDeDepentendes and PreencherDadosDeDependentes test for.
+                ' EOF means no row for the code; both fields are left empty. An empty Codigo is the
+                ' signal ValidaListaDeDepentendes and PreencherDadosDeDependentes test for.
                 If CType(grauParentescoDados.DefaultView, UAUADODB.RecordsetClass).EOF Then
                     grauParentescoInfo.Codigo = String.Empty
                     grauParentescoInfo.Nome = String.Empty
@@ -131,7 +130,7 @@ Namespace Prospect
                 Dim consultarPorCodigo = New ConsultarGrauParentescoPorChave
                 consultarPorCodigo.Codigo = CInt(itemRequest.NumGPar_Pdep)
                 grauDependecenInfo = BuscarGrauParentescoPorCodigo(consultarPorCodigo)
-                If String.IsNullOrEmpty(grauDependecenInfo.Nome) Then
+                If String.IsNullOrEmpty(grauDependecenInfo.Codigo) Then
                     strErroValidacao = "Verifique se o grau de dependencia existe."
                     Return strErroValidacao
                 End If
@@ -164,12 +163,12 @@ Namespace Prospect
                             grauDependecenInfo = BuscarGrauParentescoPorCodigo(consultarPorCodigo)
                             ' Items whose kinship code is not found are skipped without adding any
                             ' message.
-                            If String.IsNullOrEmpty(grauDependecenInfo.Nome) = False Then
+                            If String.IsNullOrEmpty(grauDependecenInfo.Codigo) = False Then
                                 objComp.GravarDependenteProspect(itemRequest, atualizarPessoas, usuario)
                                 msgRetorno = msgRetorno & ""
                             End If
                         Else
-                            msgRetorno = msgRetorno & String.Format("Falha ao gravar o {0}, dependente precisa possuir um cadastro.\n", itemRequest.NumPptDep_Pdep)
+                            msgRetorno = msgRetorno & String.Format("Falha ao gravar o {0}, dependente precisa possuir um cadastro.", itemRequest.NumPptDep_Pdep) & vbCrLf
                         End If
 
                     End If
