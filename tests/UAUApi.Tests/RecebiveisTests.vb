@@ -38,7 +38,8 @@ Public Class RecebiveisTests
     ''' A client's open sales by CPF with their items, instalments by due date, each with its open slips (under their own
     ''' number, also one past the Integer range, as SeuNum_Bol is a BIGINT; a settled one, Status_Rea not 0, left out; one with
     ''' a Pix part told as such, and one of two instalments as grouped) and its active Pix charge (one of another status left
-    ''' out); a sale where the client is not the titular comes only when asked for, and QtdeParcelas caps each sale's instalments.
+    ''' out); a sale where the client is not the titular comes only when asked for, QtdeParcelas caps each sale's instalments, and
+    ''' an end date given without a start date keeps its bound.
     ''' A cancelled sale (19402) and one with nothing to receive (19403) are not open.
     ''' </summary>
     <Fact>
@@ -65,6 +66,7 @@ Public Class RecebiveisTests
 
         Assert.Equal("19400 [AP-19400 Apartamento 19400] 1:500 bol 19400 False False bol 31010 True True,2:600 bol 31010 True True bol 3000052310 False False pix TX19400", vendas(""))
         Assert.Equal("19400 [AP-19400 Apartamento 19400] 1:500 bol 19400 False False bol 31010 True True / 19401 [] 1:700", vendas(",""PesquisaPorNaoTitulares"":true,""QtdeParcelas"":1"))
+        Assert.Equal("19400 [AP-19400 Apartamento 19400] 1:500 bol 19400 False False bol 31010 True True", vendas(",""DataFimVencimento"":""2031-02-28"""))
     End Sub
 
     ''' <summary>

@@ -49,12 +49,12 @@ Namespace Recebiveis
                 If request.QtdeParcelas <= 0 Then
                     request.QtdeParcelas = parcelas.Count 'setando a qtde de parcelas total
                 End If
-                ' Only an unset start date triggers this, and then a supplied end date is
-                ' overwritten as well. Min and Max throw on an empty sequence, so this relies on
-                ' parcelas holding at least one row.
-                If (request.DataInicioVencimento <= DateTime.MinValue) Then
+                ' Only an unset start date triggers this, and a supplied end date is kept.
+                ' Min and Max throw on an empty sequence, so this runs only when parcelas holds
+                ' at least one row.
+                If (request.DataInicioVencimento <= DateTime.MinValue) AndAlso parcelas.Count > 0 Then
                     request.DataInicioVencimento = parcelas.Min(Function(d) d.Data_Prc).Date 'o date retira as horas, para conseguir buscar as parcelas
-                    request.DataFimVencimento = parcelas.Max(Function(d) d.Data_Prc).Date
+                    If request.DataFimVencimento <= DateTime.MinValue Then request.DataFimVencimento = parcelas.Max(Function(d) d.Data_Prc).Date
                 End If
                 boletos = obj.ConsultarBoletosParcelaVenda(vendas)
                 pix = obj.ConsultarPixParcelaVenda(vendas)
