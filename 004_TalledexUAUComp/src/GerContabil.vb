@@ -807,7 +807,7 @@ Public Class GerContabil
 
     Public Function ConsultarEmpresasPorPeriodo(anoFiscal As Integer,
                                                 usuarioLogado As String,
-                                                empresas As Integer) As MascaraGeralEmpresa
+                                                empresas As String) As MascaraGeralEmpresa
         Dim consultaEmpresas As New MascaraGeralEmpresa
 
         Try

@@ -28,7 +28,7 @@ Public Class RelatorioContabilTests
     ''' <summary>
     ''' The chart masks of a fiscal year for a user: those linked to a company the user works in (once each, also for one
     ''' mask or some companies only, the user holding two works in the company), and, by period, also those linked to no
-    ''' company; the companies of one of them.
+    ''' company; the companies of one of them, and of two.
     ''' </summary>
     <Fact>
     Public Sub MascarasEEmpresasDoUsuarioNoAno()
@@ -47,6 +47,8 @@ Public Class RelatorioContabilTests
 
         Dim empresas = Linhas(api.Postar("RelatorioContabil/ConsultarEmpresasPorPeriodoEEmpresa", "{""ano_fiscal"":2024,""usuario"":""U13000"",""empresas"":""13002""}"))
         Assert.Equal({"13004 13002 Contabil 13002"}, empresas.Select(Function(e) $"{e("NumMsc_mge")} {e("Empresa_mge")} {e("Desc_emp")}"))
+        empresas = Linhas(api.Postar("RelatorioContabil/ConsultarEmpresasPorPeriodoEEmpresa", "{""ano_fiscal"":2024,""usuario"":""U13000"",""empresas"":""13000,13002""}"))
+        Assert.Equal({"13000 13000 Contabil 13000", "13004 13002 Contabil 13002"}, empresas.Select(Function(e) $"{e("NumMsc_mge")} {e("Empresa_mge")} {e("Desc_emp")}").OrderBy(Function(e) e))
     End Sub
 
     ''' <summary>The people who sign for a company: the responsible one with its role and the accountant with the CRC.</summary>

@@ -154,11 +154,11 @@ Namespace RelatorioContabil
             Dim oBanco As GerContabil = New GerContabil()
             Try
                 ' This calls ConsultarEmpresasPorPeriodo, the method behind the
-                ' ConsultarEmpresasPorPeriodo action, with empresas added as a third argument
-                ' after CInt. So empresas must hold one value that converts to Integer, or the
-                ' call ends in ServerError.
+                ' ConsultarEmpresasPorPeriodo action, with empresas added as a third argument: the
+                ' string of several companies, each passed through CInt, so each must convert to
+                ' Integer, or the call ends in ServerError.
                 Return Utilitarios.RetornaDataSetJson(MetodosGerais.RetornaDataSet(CType(oBanco.ConsultarEmpresasPorPeriodo(request.ano_fiscal,
-                                                                                                                           request.usuario, CInt(request.empresas)), BusinessEntity).DefaultView))
+                                                                                                                           request.usuario, String.Join(",", request.empresas.Split(","c).Select(Function(empresa) CInt(empresa)))), BusinessEntity).DefaultView))
             Catch ex As Exception
                 Return ResponseHandler.ServerError(ex)
             End Try
