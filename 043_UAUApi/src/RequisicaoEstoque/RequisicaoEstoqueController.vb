@@ -20,7 +20,7 @@ Public Class RequisicaoEstoqueController
             request.Insumo = Comp.MetodosGerais.TrocarCaracteresEspeciais(request.Insumo)
             Dim result = _EstoqueManager.ListarInsumosDisponivelEstoque(dadosEmpresaObra, request.Insumo, request.Categoria, request.Page, request.PageSize)
             Dim pageCount As Integer = 1
-            If result.Count > 0 Then
+            If result.Count > 0 AndAlso request.PageSize > 0 Then
                 pageCount = Math.Ceiling(result.First().TotalPage / request.PageSize)
             End If
             gerLog.InserirLogUsoMobile(request.Usuario, "ListarInsumosDisponivelEstoque", "Lista de insumos disponíveis em estoque")
@@ -335,7 +335,7 @@ Public Class RequisicaoEstoqueController
 
         Try
             Dim pageCount As Integer = 1
-            If result.Count > 0 Then
+            If result.Count > 0 AndAlso request.PageSize > 0 Then
                 pageCount = Math.Ceiling(result.First().TotalPage / request.PageSize)
             End If
 
