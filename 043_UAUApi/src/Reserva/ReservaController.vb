@@ -510,7 +510,7 @@ Namespace Reserva
                 oRetorno.Continua = True
                 oRetorno.Sucesso = True
 
-                drReserva = request.dados_reserva().Tables("reserva").Rows.Item(0)
+                If request.dados_reserva().Tables("reserva").Rows.Count > 0 Then drReserva = request.dados_reserva().Tables("reserva").Rows.Item(0)
 
                 If drReserva Is Nothing Then
                     oRetorno.AddMensagem("As informações sobre a reserva não foram preenchidas!")
@@ -583,7 +583,7 @@ Namespace Reserva
                         Return BadRequest(oRetorno.Mensagem)
                     End If
 
-                    If request.dados_reserva().Tables("taxa") Is Nothing Then
+                    If request.dados_reserva().Tables("taxa") Is Nothing OrElse request.dados_reserva().Tables("taxa").Rows.Count = 0 Then
                         oRetorno.AddMensagem("As informações a respeito do taxa (controle financeiro) são obrigatórias, pois está marcado para gerar taxa!")
                         oRetorno.Sucesso = False
                         Return BadRequest(oRetorno.Mensagem)
@@ -636,6 +636,8 @@ Namespace Reserva
 
             Catch exNeg As ApiValidateException
                 oRetorno.AddMensagem(exNeg.Message)
+                oRetorno.Sucesso = False
+                Return BadRequest(oRetorno.Mensagem)
             Catch ex As Exception
                 Return ResponseHandler.ServerError(ex)
             End Try
