@@ -207,6 +207,9 @@ request.s_usuario, request.tipo_usuario, request.s_usuario)
                 oLancRendimentoLojista.SetColumnNull(oLancRendimentoLojista.ColumnNames.DataAprov_lrj)
                 oLancRendimentoLojista.SetColumnNull(oLancRendimentoLojista.ColumnNames.ObsAbono_lrj)
                 oResultadoGravacao = oGerShopping.GravarLancRendimentoLojista(oLancRendimentoLojista, IIf(request.lojista, GerShopping.EnumUsuarioOrigem.Lojista, GerShopping.EnumUsuarioOrigem.Auditor), IIf(request.tipo_usuario = 0, request.usuario, "ROOT"), request.tipo_usuario, request.usuario)
+                If (oResultadoGravacao.Sucesso = False) Then
+                    Return ResponseHandler.BadRequest(oResultadoGravacao.Mensagem, "Não foi possível realizar sua requisição.")
+                End If
                 'Gravar o restante dos dias deste mês (caso seja o último dia) zerados
                 If Format(request.dia, "dd") = Date.DaysInMonth(Format(request.dia, "yyyy"), Format(request.dia, "MM")) Then
                     Dim d1 = CDate("01/" & Format(request.dia, "MM/yyyy"))
@@ -227,6 +230,9 @@ request.s_usuario, request.tipo_usuario, request.s_usuario)
                             oLancRendimentoLojista.SetColumnNull(oLancRendimentoLojista.ColumnNames.DataAprov_lrj)
                             oLancRendimentoLojista.SetColumnNull(oLancRendimentoLojista.ColumnNames.ObsAbono_lrj)
                             oResultadoGravacao = oGerShopping.GravarLancRendimentoLojista(oLancRendimentoLojista, GerShopping.EnumUsuarioOrigem.Cadastro, IIf(request.tipo_usuario = 0, request.usuario, "ROOT"), request.tipo_usuario, request.usuario)
+                            If (oResultadoGravacao.Sucesso = False) Then
+                                Return ResponseHandler.BadRequest(oResultadoGravacao.Mensagem, "Não foi possível realizar sua requisição.")
+                            End If
                         End If
                         d1 = d1.AddDays(1)
                     End While
