@@ -59,9 +59,9 @@ Public Class SqlInjectionValidationFilter
 
     Public Overrides Sub OnActionExecuting(actionContext As HttpActionContext)
         Try
-            If actionContext.Request.RequestUri.AbsoluteUri.ToLower().Contains("rotinasgerais") Or actionContext.Request.RequestUri.AbsoluteUri.ToLower().Contains("ConsultarDadosDemonstrativoPagtoCliente".ToLower()) Or actionContext.Request.RequestUri.AbsoluteUri.ToLower().Contains("anexo") Or
-                   actionContext.Request.RequestUri.AbsoluteUri.ToLower().Contains("proposta") Or actionContext.Request.RequestUri.AbsoluteUri.ToLower().Contains("pessoas") Or actionContext.Request.RequestUri.AbsoluteUri.ToLower().Contains("gerarprocesso") Or
-                   actionContext.Request.RequestUri.AbsoluteUri.ToLower().Contains("buscaunidades") Or actionContext.Request.RequestUri.AbsoluteUri.ToLower().Contains("consultarcontasrecebercalc") Or actionContext.Request.RequestUri.AbsoluteUri.ToLower().Contains("configgerais".ToLower()) Then
+            If actionContext.Request.RequestUri.AbsolutePath.ToLower().Contains("rotinasgerais") Or actionContext.Request.RequestUri.AbsolutePath.ToLower().Contains("ConsultarDadosDemonstrativoPagtoCliente".ToLower()) Or actionContext.Request.RequestUri.AbsolutePath.ToLower().Contains("anexo") Or
+                   actionContext.Request.RequestUri.AbsolutePath.ToLower().Contains("proposta") Or actionContext.Request.RequestUri.AbsolutePath.ToLower().Contains("pessoas") Or actionContext.Request.RequestUri.AbsolutePath.ToLower().Contains("gerarprocesso") Or
+                   actionContext.Request.RequestUri.AbsolutePath.ToLower().Contains("buscaunidades") Or actionContext.Request.RequestUri.AbsolutePath.ToLower().Contains("consultarcontasrecebercalc") Or actionContext.Request.RequestUri.AbsolutePath.ToLower().Contains("configgerais".ToLower()) Then
                 Return
             End If
             Dim requestContent As String = String.Empty
@@ -77,7 +77,7 @@ Public Class SqlInjectionValidationFilter
                 End Try
             End If
 
-            Dim isAuthRoute As Boolean = actionContext.Request.RequestUri.AbsoluteUri.ToLower().Contains("autenticador")
+            Dim isAuthRoute As Boolean = actionContext.Request.RequestUri.AbsolutePath.ToLower().Contains("autenticador")
 
             If Not String.IsNullOrWhiteSpace(requestContent) Then
                 If ContainsSqlInjection(requestContent, isAuthRoute) Then
@@ -154,7 +154,7 @@ Public Class SqlInjectionValidationFilter
             ' Buscar campos sensíveis no JSON
             For Each token As JToken In jsonObject.SelectTokens("$..*")
                 If token.Type = JTokenType.String Then
-                    Dim fieldName = CType(token.Parent, JProperty)?.Name?.ToLower()
+                    Dim fieldName = TryCast(token.Parent, JProperty)?.Name?.ToLower()
                     Dim fieldValue As String = token.ToString()
 
                     If patternRegex.IsMatch(fieldValue) AndAlso IsSensitiveField(fieldName) Then
@@ -176,7 +176,7 @@ Public Class SqlInjectionValidationFilter
 
             For Each token As JToken In jsonObject.SelectTokens("$..*")
                 If token.Type = JTokenType.String Then
-                    Dim fieldName = CType(token.Parent, JProperty)?.Name?.ToLower()
+                    Dim fieldName = TryCast(token.Parent, JProperty)?.Name?.ToLower()
                     Dim fieldValue As String = token.ToString()
 
                     If IsSensitiveField(fieldName) Then
