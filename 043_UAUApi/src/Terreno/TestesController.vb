@@ -42,12 +42,12 @@ Public Class TestesController
             If Not String.IsNullOrEmpty(digitobolinha) AndAlso Right(digitobolinha, 1) <> "\" Then digitobolinha = digitobolinha & "\"
 
             vErro = 7
-            System.IO.Directory.GetAccessControl(digitobolinha)
-            vErro = 8
-
             If Not (System.IO.Directory.Exists(digitobolinha)) Then
                 Throw New Exception("O diretório informado não existe ou o sistema não tem acesso!")
             End If
+
+            System.IO.Directory.GetAccessControl(digitobolinha)
+            vErro = 8
 
             vErro = 9
 
@@ -57,7 +57,7 @@ Public Class TestesController
                 Throw New Talledex.UAU.Comp.ExceptionValidacaoUAU("Não será possível anexar o arquivo. O nome do arquivo informado não é válido.")
             End If
 
-            Dim fs As New System.IO.FileStream(caminhoArquivo, System.IO.FileMode.Create)
+            Using fs As New System.IO.FileStream(caminhoArquivo, System.IO.FileMode.Create)
 
             vErro = 10
             ArquivoDestino = fs.Name
@@ -66,6 +66,7 @@ Public Class TestesController
             stream.Close()
             fs.Close()
             fs.Dispose()
+            End Using
 
             vErro = 12
 
