@@ -238,7 +238,7 @@ Public Class TradutoraVenda
 
     Private Function TraduzirDescontosDeImposto(ByVal listaDeDescontosDeImpostosModel As List(Of Models.Venda.DescontoDeImposto)) As List(Of Talledex.UAU.Vendas.ObjetosDeNegocio.Venda.DescontoDeImposto)
         Dim descontosDeImposto As New List(Of Talledex.UAU.Vendas.ObjetosDeNegocio.Venda.DescontoDeImposto)
-        For Each imposto As Talledex.UAU.Vendas.ObjetosDeNegocio.Venda.DescontoDeImposto In descontosDeImposto
+        For Each imposto As Models.Venda.DescontoDeImposto In listaDeDescontosDeImpostosModel
             Dim imp As New Talledex.UAU.Vendas.ObjetosDeNegocio.Venda.DescontoDeImposto
             With imp
                 .Aliquota = imposto.Aliquota
