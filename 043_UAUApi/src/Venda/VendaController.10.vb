@@ -282,8 +282,17 @@ Namespace Venda
 
 			Dim gerVenda As New Talledex.UAU.Comp.GerVenda
 			Dim dts As DataSet
+			Dim login As String = CType(AutenticadorHandler.UsuarioAutenticado(), String)
+			Dim gerObras As New Talledex.UAU.Comp.GerObras()
+			Dim resultadoExecucao As Talledex.UAU.Comp.ResultadoExecucao
 
 			Try
+
+				resultadoExecucao = gerObras.VerificarUsuarioAcessoNaObra(login, request.empresa, request.obra)
+
+				If (Not resultadoExecucao.Sucesso) Then
+					Return ResponseHandler.NaoAutorizado(resultadoExecucao.Mensagem)
+				End If
 
 				dts = MetodosGerais.RetornaDataSet(DirectCast(gerVenda.ConsultarPlanoIdxVenda(request.empresa, request.obra, request.venda).DefaultView, UAUADODB.Recordset), "PlanoIdx")
 
