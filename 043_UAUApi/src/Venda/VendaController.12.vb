@@ -197,7 +197,7 @@ Namespace Venda
                 Dim FalhaNaImportacao As String = "Falha na Importação de Parcelas! Favor corrigir as inconsistências e tentar importar novamente!"
                 ' A missing list is answered with the BadRequest at the end. An empty list still
                 ' goes to the import with no sales.
-                If Not IsNothing(request.custas) Then
+                If Not IsNothing(request) AndAlso Not IsNothing(request.custas) Then
                     Dim ListaDeVendas As New List(Of Talledex.UAU.Vendas.ObjetosDeNegocio.Venda.Venda)
                     ListaDeVendas = PreencherListaDeParcelasDaVenda(request.custas)
 
