@@ -52,6 +52,7 @@ Namespace Venda
                             If status.Fields("Status_rea").Value = 0 Then
 
                                 tmgr.BeginTransaction()
+                                Do While Not rec.EOF
                                 'se for boleto simples ou composto
                                 If repBoleto.OrigemBoleto_bol = 0 Then
 
@@ -64,6 +65,8 @@ Namespace Venda
                                     gerVendas.AtualizarStatusPropostaRecebAuto(rec.Fields("NumVend_prc").Value, rec.Fields("NumParc_Prc").Value, rec.Fields("NumParcGer_Prc").Value, rec.Fields("Tipo_Prc").Value, numeroBanco, seuNumero, 0, 0, EnumeradoresBoleto.OcorrenciaExclusaoBoleto.ManualSistema, CustomToUpper(AutenticadorHandler.UsuarioAutenticado()), True)
 
                                 End If
+                                rec.MoveNext()
+                                Loop
 
                                 tmgr.CommitTransaction()
 
@@ -73,8 +76,15 @@ Namespace Venda
                                 Return retornoExecucao
                             End If
 
+                        Else
+                            retornoExecucao.Sucesso = False
+                            retornoExecucao.Mensagem = "Não foi possível consultar o status do seguinte boleto!" & vbNewLine & "SeuNumero: " & seuNumero & " - Banco: " & numeroBanco
+                            Return retornoExecucao
                         End If
-                        rec.MoveNext()
+                    Else
+                        retornoExecucao.Sucesso = False
+                        retornoExecucao.Mensagem = "O seguinte boleto não possui parcelas vinculadas!" & vbNewLine & "SeuNumero: " & seuNumero & " - Banco: " & numeroBanco
+                        Return retornoExecucao
                     End If
                     retornoExecucao.Sucesso = True
                     retornoExecucao.Mensagem = "O seguinte boleto foi excluído com sucesso!" & vbNewLine & "SeuNumero: " & seuNumero & " - Banco: " & numeroBanco
@@ -509,7 +519,7 @@ Namespace Venda
                     Return Ok(Of String)(sb.ToString)
                 End If
 
-                Return BadRequest($"A(s) venda(s) não poderá(ão) ser gerada(s). Motivo(s): {String.Join("\n", gerenciadorVenda.Inconsistencias)}")
+                Return BadRequest($"A(s) venda(s) não poderá(ão) ser gerada(s). Motivo(s): {String.Join(vbNewLine, gerenciadorVenda.Inconsistencias)}")
 
             Catch ex As Exception
                 Return ResponseHandler.ServerError(ex, "")
