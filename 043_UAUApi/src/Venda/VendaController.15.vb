@@ -123,7 +123,7 @@ Partial Public Class VendaController
             ' The query is deferred. It runs again for Count and again for the message text.
             If Not query Is Nothing AndAlso query.Count > 0 Then
                 resultado.AddMensagem("Existem parcelas com cliente cobrança que não estão na lista de clientes da venda de intermediação:")
-                resultado.AddMensagem($"{String.Join("\n", query.Select(Function(p) $"Nº Parc.: {p.NumeroParcela}, Nº Parc. Ger.: {p.NumeroParcelaGeral}, Tipo: {p.TipoParcela}, Cliente Cobrança: {p.ClienteCobranca}"))}")
+                resultado.AddMensagem($"{String.Join(Environment.NewLine, query.Select(Function(p) $"Nº Parc.: {p.NumeroParcela}, Nº Parc. Ger.: {p.NumeroParcelaGeral}, Tipo: {p.TipoParcela}, Cliente Cobrança: {p.ClienteCobranca}"))}")
             End If
 
             If dtoVenda.Vendas(0).Parcelas.Any(Function(p) p.PadraoCobranca = 0) Then
@@ -160,7 +160,7 @@ Partial Public Class VendaController
             If Not dtoVenda.Vendas(0).VendaVinculada Is Nothing AndAlso Not gerarVendaPrincipal Then
                 ' The empresa, obra and numero of the linked sale must all be filled before it is
                 ' looked up.
-                If dtoVenda.Vendas(0).VendaVinculada.Empresa > 0 AndAlso Not String.IsNullOrEmpty(dtoVenda.Vendas(0).VendaVinculada.Obra) And dtoVenda.Vendas(0).VendaVinculada.Numero > 0 Then
+                If dtoVenda.Vendas(0).VendaVinculada.Empresa > 0 AndAlso Not String.IsNullOrEmpty(dtoVenda.Vendas(0).VendaVinculada.Obra) And dtoVenda.Vendas(0).VendaVinculada.Numero > 0 AndAlso dtoVenda.Vendas(0).Clientes.Any(Function(c) c.TipoDeCliente = TipoDeClienteEnum.Titular) Then
                     ' The titular with the highest PercentualDoTitular is passed as the client for
                     ' the link check.
                     If Not GerVenda.ValidarVendaVinculada(dtoVenda.Vendas(0).VendaVinculada.Empresa, dtoVenda.Vendas(0).VendaVinculada.Obra, dtoVenda.Vendas(0).VendaVinculada.Numero, dtoVenda.Vendas(0).Usuario, (From c In dtoVenda.Vendas(0).Clientes Where c.TipoDeCliente = TipoDeClienteEnum.Titular Order By c.PercentualDoTitular Descending).FirstOrDefault.CodigoCliente) Then
@@ -176,7 +176,9 @@ Partial Public Class VendaController
                 resultado.AddMensagem($"Não será possível realizar a geração da venda com a data da venda maior que 10 anos.")
             End If
 
-            If gerarVendaPrincipal Then
+            If gerarVendaPrincipal AndAlso dtoVenda.Vendas.Count < 2 Then
+                resultado.AddMensagem("Foi informado que irá gerar venda principal, mas o objeto não foi preenchido.")
+            ElseIf gerarVendaPrincipal Then
                 If dtoVenda.Vendas(1).ItensVenda.Count = 0 Then
                     resultado.AddMensagem("Os itens da venda principal não foram informados.")
                 End If
@@ -208,7 +210,7 @@ Partial Public Class VendaController
                 Dim totalDeducoes2 = dtoVenda.Vendas(1).Comissoes.Where(Function(c) c.TipoDePagamento = TipoPagamentoEnum.Direta).Sum(Function(c) c.ValorDaComissao)
 
                 If Math.Round(comissaoTotal2 - totalDeducoes2, 2) <= 0 Then
-                    resultado.AddMensagem($"O valor total de comissão direta da venda principal não pode ser igual ao valor total da venda. Valor total da venda: R${Math.Round(dtoVenda.Vendas(1).ItensVenda.Sum(Function(i) i.Preco * i.Quantidade / 100 * Double.Parse(i.PercentualComissao)), 2).ToString("F2")}, valor total de comissão direta: R${Math.Round(dtoVenda.Vendas(1).Comissoes.Where(Function(c) c.TipoDePagamento = TipoPagamentoEnum.Direta).Sum(Function(c) c.ValorDaComissao), 2).ToString("F2")}.")
+                    resultado.AddMensagem($"O valor total de comissão direta da venda principal não pode ser igual ao valor total da venda. Valor total da venda: R${Math.Round(comissaoTotal2, 2).ToString("F2")}, valor total de comissão direta: R${Math.Round(dtoVenda.Vendas(1).Comissoes.Where(Function(c) c.TipoDePagamento = TipoPagamentoEnum.Direta).Sum(Function(c) c.ValorDaComissao), 2).ToString("F2")}.")
                 End If
 
                 If dtoVenda.Vendas(1).Parcelas.Any(Function(p) p.DataVencimento < dtoVenda.Vendas(1).DataDaVenda) Then
@@ -223,7 +225,7 @@ Partial Public Class VendaController
 
                 If Not query2 Is Nothing AndAlso query2.Count > 0 Then
                     resultado.AddMensagem("Existem parcelas com cliente cobrança que não estão na lista de clientes da venda principal:")
-                    resultado.AddMensagem($"{String.Join("\n", query2.Select(Function(p) $"Nº Parc.: {p.NumeroParcela}, Nº Parc. Ger.: {p.NumeroParcelaGeral}, Tipo: {p.TipoParcela}, Cliente Cobrança: {p.ClienteCobranca}"))}")
+                    resultado.AddMensagem($"{String.Join(Environment.NewLine, query2.Select(Function(p) $"Nº Parc.: {p.NumeroParcela}, Nº Parc. Ger.: {p.NumeroParcelaGeral}, Tipo: {p.TipoParcela}, Cliente Cobrança: {p.ClienteCobranca}"))}")
                 End If
 
                 If dtoVenda.Vendas(1).Parcelas.Any(Function(p) p.PadraoCobranca = 0) Then
