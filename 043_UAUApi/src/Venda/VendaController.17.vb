@@ -131,7 +131,7 @@ Partial Public Class VendaController
 
                     parcelaCriar.TaxaSegundoJuros = Convert.ToDouble(parcela.PercentualSegundoJuros.Value)
                     ' definir data inicio segundo juros somente, caso venum podedefinido na api de inclus‹o de venda  
-                    If parcelaCriar.DataInicioSegundoJuros > DateTime.MinValue Then
+                    If parcela.DataInicioSegundoJuros.HasValue AndAlso parcela.DataInicioSegundoJuros.Value > DateTime.MinValue Then
                         parcelaCriar.DataInicioSegundoJuros = parcela.DataInicioSegundoJuros.Value
                     End If
                 End If
