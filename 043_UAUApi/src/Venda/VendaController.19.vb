@@ -410,11 +410,13 @@ Partial Public Class VendaController
                                                                                                     ' dropped. When several items share the number, the
                                                                                                     ' first one is used.
                                                                                                     If allItens?.FirstOrDefault IsNot Nothing Then
+                                                                                                        SyncLock parcela.DescontosDeImposto
                                                                                                         parcela.DescontosDeImposto.Add(New DescontoDeImposto With {
                                                                                                               .Item = allItens.FirstOrDefault,
                                                                                                               .ValorDescontoDoImposto = desconto.ValDesc_vdh,
                                                                                                               .ValorPrincipal = desconto.ValPrinc_vdh
                                                                                                           })
+                                                                                                        End SyncLock
                                                                                                     End If
                                                                                                 End Sub)
 
