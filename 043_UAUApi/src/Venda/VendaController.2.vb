@@ -45,15 +45,15 @@ Partial Public Class VendaController
                                                                 parcela.NumParcGer_reaj, parcela.NumVenda_reaj, parcela.Obra_reaj, parcela.Tipo_reaj).RowCount = 0 Then
                         entrada.AppendLine($"[{parcela.Empresa_reaj}]-[{parcela.Obra_reaj}]-[{parcela.NumVenda_reaj}]-[{parcela.NumParc_reaj}]-[{parcela.NumParcGer_reaj}]-[{parcela.Tipo_reaj}] A parcela informada não existe em contas a receber!")
                     End If
-                    ' The duplicate key leaves out Empresa_reaj and ignores case. The same work,
-                    ' sale and instalment under two companies therefore counts as a duplicate.
-                    If linhasProcessadas.Contains($"{parcela.Obra_reaj}|{parcela.NumVenda_reaj}|{parcela.NumParc_reaj}|{parcela.NumParcGer_reaj}|{parcela.Tipo_reaj}", StringComparer.CurrentCultureIgnoreCase) Then
+                    ' The duplicate key includes Empresa_reaj and ignores case. The same work,
+                    ' sale and instalment under two companies therefore counts as distinct.
+                    If linhasProcessadas.Contains($"{parcela.Empresa_reaj}|{parcela.Obra_reaj}|{parcela.NumVenda_reaj}|{parcela.NumParc_reaj}|{parcela.NumParcGer_reaj}|{parcela.Tipo_reaj}", StringComparer.CurrentCultureIgnoreCase) Then
                         entrada.AppendLine($"[{parcela.Empresa_reaj}]-[{parcela.Obra_reaj}]-[{parcela.NumVenda_reaj}]-[{parcela.NumParc_reaj}]-[{parcela.NumParcGer_reaj}]-[{parcela.Tipo_reaj}] A parcela está duplicada na lista!")
                     End If
 
                     ' Every key is recorded, even for instalments not found. Later copies of a
                     ' missing instalment are still flagged as duplicates.
-                    linhasProcessadas.Add($"{parcela.Obra_reaj}|{parcela.NumVenda_reaj}|{parcela.NumParc_reaj}|{parcela.NumParcGer_reaj}|{parcela.Tipo_reaj}")
+                    linhasProcessadas.Add($"{parcela.Empresa_reaj}|{parcela.Obra_reaj}|{parcela.NumVenda_reaj}|{parcela.NumParc_reaj}|{parcela.NumParcGer_reaj}|{parcela.Tipo_reaj}")
 
                 Next
             End Using
