@@ -55,7 +55,7 @@ Namespace Venda
                     If Not IsNothing(vendedor) Then hist.CpfCnpjVendedor = vendedor.Cpf_pes
 
                     'Itens da venda
-                    Dim itensDaVendaHist = listaRsVendasHist.ItensVendaHist.Where(Function(x) x.Num_iti = vendaHist.Num_vhist And x.Obra_iti = vendaHist.Obra_vhist And x.Empresa_vhist = vendaHist.Empresa_vhist).ToList
+                    Dim itensDaVendaHist = listaRsVendasHist.ItensVendaHist.Where(Function(x) x.Num_iti = vendaHist.NumVend_vhist And x.Obra_iti = vendaHist.Obra_vhist And x.Empresa_vhist = vendaHist.Empresa_vhist).ToList
                     ' Every other section matches on the triple of sale number, company and work.
                     ' Matching on the sale number alone would attach rows from a sale with the
                     ' same number in another company or work.
@@ -222,7 +222,7 @@ Namespace Venda
                 ' Each item is copied field by field. The company code comes from the item row,
                 ' not from the parent history record.
                 hist.Itens = New List(Of ItemDaVenda)
-                Parallel.ForEach(itensVendaHist, Sub(iti)
+                itensVendaHist.ForEach(Sub(iti)
                                                      hist.Itens.Add(New ItemDaVenda With {
                                                                         .NumeroVenda = iti.Num_iti,
                                                                         .NumeroSeqItemVenda = iti.NumSeq_iti,
@@ -251,7 +251,7 @@ Namespace Venda
                 ' Replaces hist.Parcelas with a new list, so an entry with no installments gets an
                 ' empty list.
                 hist.Parcelas = New List(Of Parcela)
-                Parallel.ForEach(contasReceberHist, Sub(parc)
+                contasReceberHist.ForEach(Sub(parc)
                                                          ' The two trailing constructor arguments are always
                                                          ' 0 here. No history column supplies them.
                                                          hist.Parcelas.Add(New Parcela(
@@ -325,7 +325,7 @@ Namespace Venda
         Private Sub PreencherPlanoIndexadorHistorico(planoIndexadorHist As List(Of PlanoIndexadorHistInfo), hist As HistoricoVenda)
             Try
                 hist.PlanosIndexadores = New List(Of PlanoIndexadorDaVenda)
-                Parallel.ForEach(planoIndexadorHist, Sub(pi)
+                planoIndexadorHist.ForEach(Sub(pi)
                                                          hist.PlanosIndexadores.Add(New PlanoIndexadorDaVenda With {
                                                                                         .Numero = pi.NumVenda_pi,
                                                                                         .CodigoObra = pi.Obra_pi,
@@ -346,7 +346,7 @@ Namespace Venda
                 ' Replaces hist.Clientes with a new list, so an entry with no clients gets an
                 ' empty list.
                 hist.Clientes = New List(Of ClienteDaVenda)
-                Parallel.ForEach(clienteHist, Sub(cl)
+                clienteHist.ForEach(Sub(cl)
                                                   hist.Clientes.Add(New ClienteDaVenda With {
                                                                         .CodigoCliente = cl.CodCli_vcl,
                                                                         .NumeroVenda = cl.NumVenda_vcl,
@@ -370,7 +370,7 @@ Namespace Venda
         Private Sub PreencherImpostoHistorico(impostoHist As List(Of VendaImpostoHistInfo), hist As HistoricoVenda)
             Try
                 hist.Impostos = New List(Of ImpostoDaVenda)
-                Parallel.ForEach(impostoHist, Sub(imp)
+                impostoHist.ForEach(Sub(imp)
                                                   hist.Impostos.Add(New ImpostoDaVenda With {
                                                                         .CodigoDoImposto = imp.CodImp_vim,
                                                                         .CodigoReduzidoDoImposto = imp.CodImpRed_vim})
@@ -387,7 +387,7 @@ Namespace Venda
         Private Sub PreencherSeguroHistorico(seguroHist As List(Of VendasSeguroHistInfo), hist As HistoricoVenda)
             Try
                 hist.Seguros = New List(Of Seguro)
-                Parallel.ForEach(seguroHist, Sub(seg)
+                seguroHist.ForEach(Sub(seg)
                                                  hist.Seguros.Add(New Seguro With {
                                                                       .NumeroVenda = seg.NumVenda_vsg,
                                                                       .CodigoEmpresa = seg.Empresa_vsg,
@@ -411,7 +411,7 @@ Namespace Venda
         Private Sub PreencherParametrosDaVendaHistorico(parametrosHist As List(Of VendasLogParcHistInfo), hist As HistoricoVenda)
             Try
                 hist.Parametros = New List(Of ParametrosDaVenda)
-                Parallel.ForEach(parametrosHist, Sub(param)
+                parametrosHist.ForEach(Sub(param)
                                                      ' The source columns mix lower-case and mixed-case
                                                      ' names (data_vl, mnt_vl, MntMnt_vl). They are used
                                                      ' exactly as the record class defines them.
