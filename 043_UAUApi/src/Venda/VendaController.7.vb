@@ -479,29 +479,28 @@ Namespace Venda
                             .PlanosIndexadores.AddRange((From Ats In tPlanoIndexador.Lista Order By Ats.Grupo).ToList())
 
                             Dim tComentarios = New With {
-                                .Lista = New Collections.Concurrent.ConcurrentBag(Of UAUApi.Models.Venda.ComentarioDaVenda)
+                                .Lista = New Collections.Concurrent.ConcurrentBag(Of KeyValuePair(Of Long, UAUApi.Models.Venda.ComentarioDaVenda))
                             }
 
-                            ' The comments use the same parallel pattern, but the list built from
-                            ' this bag is not sorted afterwards.
+                            ' The comments use the same parallel pattern. Each one is stored with
+                            ' its source index so the list can be put back in source order.
                             Parallel.ForEach(novaVenda.Comentarios,
-                                Sub(coment)
+                                Sub(coment, estado, indice)
                                     With coment
-                                        tComentarios.Lista.Add(New UAUApi.Models.Venda.ComentarioDaVenda() With {
+                                        tComentarios.Lista.Add(New KeyValuePair(Of Long, UAUApi.Models.Venda.ComentarioDaVenda)(indice, New UAUApi.Models.Venda.ComentarioDaVenda() With {
                                                                 .Comentario = .Comentario,
                                                                 .DataDeCadastro = .DataDeCadastro,
                                                                 .Usuario = .Usuario,
                                                                 .Venda = .Venda
-                                        }
+                                        })
                                     )
                                     End With
                                 End Sub
                                 )
                             .Comentarios = New List(Of UAUApi.Models.Venda.ComentarioDaVenda)
-                            ' These comments go into the response in the bag's enumeration order,
-                            ' with no sort. That order does not follow the source list and can
-                            ' change from one call to the next.
-                            .Comentarios.AddRange(tComentarios.Lista)
+                            ' Comments are sorted by their source index, so the response keeps
+                            ' the source order on every call.
+                            .Comentarios.AddRange((From Ats In tComentarios.Lista Order By Ats.Key Select Ats.Value).ToList())
 
                             ' A missing real-estate financing record becomes an empty
                             ' VendasFinancImob, so DataAssinatura holds its default.
