@@ -359,13 +359,13 @@ Partial Public Class VendaController
 
                 Return Ok(vrrDescontoAntecip)
             Catch ex As Exception
-                Throw New Exception("Error. Params: " & JsonConvert.SerializeObject(request) & " --- " & ex.Message)
+                Throw New Exception("Error. Params: " & JsonConvert.SerializeObject(request) & " --- " & ex.Message, ex)
             Finally
                 If pstCalculo IsNot Nothing Then pstCalculo.Dispose()
             End Try
 
         Catch ex As Exception
-            Throw New Exception("Error. Params: " & JsonConvert.SerializeObject(request) & " --- " & ex.Message)
+            Return ResponseHandler.ServerError(ex)
         End Try
     End Function
 
