@@ -306,6 +306,8 @@ Partial Public Class VendaController
         Dim usuario As String = AutenticadorHandler.UsuarioAutenticado()
         Dim oGerVenda As New Talledex.UAU.Comp.GerVenda
         Dim oGerGestaoFinImob As New Talledex.UAU.Vendas.Gerenciadores.GerGestaoFinImob
+        Dim oGerPermissao As New Talledex.UAU.Comp.GerPermissoes
+        Dim oValidadePermissao As New Talledex.UAU.Comp.Seguranca.ValidadePermissao
         Dim objDadosRel As New UAUADODB.Recordset
         Dim pdfExport As New GrapeCity.ActiveReports.Export.Pdf.Section.PdfExport()
         Dim stream As New System.IO.MemoryStream()
@@ -329,6 +331,11 @@ Partial Public Class VendaController
             If Not (codigoEmpresaUAU = "507" OrElse codigoEmpresaUAU = "85" OrElse codigoEmpresaUAU = "1210") Then
                 Return ResponseHandler.BadRequest("Rota para geração do relatório não habilitada para a empresa.")
             End If
+            oResultadoExecucao = oGerenciadorObras.VerificarUsuarioAcessoNaObra(usuario, request.codigoEmpresa, request.codigoObra)
+            If oResultadoExecucao.Sucesso = False Then Return ResponseHandler.NaoAutorizado(oResultadoExecucao.Mensagem)
+
+            oValidadePermissao = oGerPermissao.UsuarioPossuiPermissao(usuario, "FIRESVENDA", Talledex.UAU.Comp.EnumPermissaoUAU.Consulta)
+            If Not oValidadePermissao.TemPermissao Then Return ResponseHandler.NaoAutorizado(oValidadePermissao.MensValidacao)
             oResultadoExecucao = oGerVenda.VerificaResumoVendaExiste(request.codigoEmpresa, request.codigoObra, request.numeroVenda)
             If oResultadoExecucao.Sucesso = False Then Return ResponseHandler.BadRequest(oResultadoExecucao.Mensagem)
 
@@ -379,6 +386,7 @@ Partial Public Class VendaController
                 pdfExport.Export(aRelatorio.Document, stream)
 
                 resultado = Convert.ToBase64String(stream.ToArray)
+                aRelatorio.Dispose()
             Else
                 Return ResponseHandler.BadRequest("Não há parcelas de financiamento configuradas para realizar a cobrança do reajuste na venda.")
             End If
@@ -386,6 +394,10 @@ Partial Public Class VendaController
             Return Ok(resultado)
         Catch ex As Exception
             Return ResponseHandler.ServerError(ex)
+        Finally
+            If objDadosRel IsNot Nothing AndAlso objDadosRel.State <> 0 Then objDadosRel.Close()
+            If rsTabelaMemoria IsNot Nothing AndAlso rsTabelaMemoria.State <> 0 Then rsTabelaMemoria.Close()
+            stream.Dispose()
         End Try
 
     End Function
