@@ -156,7 +156,7 @@ Partial Public Class VendaController
                     GerRecebimento.OrdenaParcelasRecebimentoParcial(assistenteRecebimento.Parcelas, recebimentoSimplificado.DataRecebimento)
                     GerRecebimento.DistribuirParteParcela(assistenteRecebimento.Parcelas, recebimentoSimplificado.ValorLiquidoRecebido)
                 Case Enumeradores.EnumeradoresVenda.TipoRecebimento.ResiduoParc
-                    assistenteRecebimento.Parcelas.OrderBy(Function(f) f.ValorResiduo)
+                    assistenteRecebimento.Parcelas = assistenteRecebimento.Parcelas.OrderBy(Function(f) f.ValorResiduo).ToList()
                     GerRecebimento.PreencheValoresRecebimentoTotalParc(assistenteRecebimento.Parcelas, False, False)
                     GerRecebimento.DistribuirResiduo(assistenteRecebimento.Parcelas, recebimentoSimplificado.ValorLiquidoRecebido)
                 Case Enumeradores.EnumeradoresVenda.TipoRecebimento.ParcelaUnica
