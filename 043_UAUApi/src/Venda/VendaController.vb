@@ -90,8 +90,7 @@ Namespace Venda
                                                        Select(Function(g) g.First).
                                                        ElementAtOrDefault(i).Tipo_pg)) Then
 
-                        ' The tuple key is the untrimmed Tipo_pg, while the service call receives
-                        ' the trimmed value.
+                        ' The tuple key and the service call both use the trimmed Tipo_pg.
                         listaDescricoesMeioRecebimento.
                             Add(
                                New Tuple(Of String, Integer)(
@@ -99,7 +98,7 @@ Namespace Venda
                                                                   Parc_Geradas.
                                                                   GroupBy(Function(p) p.Tipo_pg).
                                                                   Select(Function(g) g.First).
-                                                                  ElementAtOrDefault(i).Tipo_pg,
+                                                                  ElementAtOrDefault(i).Tipo_pg.Trim(),
                                                                meioRecebimentoGer.
                                                                   RetornarMeioDeRecebimentoPadraoDaParcela(renegociacao.
                                                                                                                  Empresa,
@@ -123,7 +122,7 @@ Namespace Venda
                                                                   Parc_Geradas.
                                                                   GroupBy(Function(p) p.Tipo_pg).
                                                                   Select(Function(g) g.First).
-                                                                  ElementAtOrDefault(i).Tipo_pg,
+                                                                  ElementAtOrDefault(i).Tipo_pg.Trim(),
                                                                venGer.
                                                                   ConsultarNumeroPadraoCobrancaVinculadoAoTipoParcelaPorObra(
                                                                                                                                   renegociacao.
@@ -230,15 +229,17 @@ Namespace Venda
                     ' it is nonzero; a zero falls back to the request's number. For example, type
                     ' standard 5 gives 5, while type standard 0 with request value 12 gives 12.
                     If (Not Information.IsNothing(renegociacao.NumeroPadraoCobranca)) Then
-                        parcela.PadraoCobranca = IIf(listaDescricoesPadrao.FirstOrDefault(Function(p) p.Item1 = parcela.TipoParcela).Item2 = 0,
+                        Dim padraoDoTipo As Integer = listaDescricoesPadrao.Where(Function(p) p.Item1 = parcela.TipoParcela).Select(Function(p) p.Item2).FirstOrDefault()
+                        parcela.PadraoCobranca = IIf(padraoDoTipo = 0,
                                                     renegociacao.NumeroPadraoCobranca,
-                                                    listaDescricoesPadrao.FirstOrDefault(Function(p) p.Item1 = parcela.TipoParcela).Item2
+                                                    padraoDoTipo
                                                  )
                     End If
 
                     ' The preferred payment method comes from the per-type lookup built above,
-                    ' keyed by the installment's type.
-                    parcela.MeioRecebimentoPreferencial = listaDescricoesMeioRecebimento.FirstOrDefault(Function(p) p.Item1 = parcela.TipoParcela).Item2
+                    ' keyed by the installment's type; a type without an entry keeps the Parcela's default.
+                    Dim meioDoTipo As Tuple(Of String, Integer) = listaDescricoesMeioRecebimento.FirstOrDefault(Function(p) p.Item1 = parcela.TipoParcela)
+                    If meioDoTipo IsNot Nothing Then : parcela.MeioRecebimentoPreferencial = meioDoTipo.Item2 : End If
                     parcela.ClienteCobrancaNum = codigoClienteCobranca
                     venda.Parcelas.Add(parcela)
                 Next
