@@ -57,12 +57,13 @@ Public Class ServicesHandler
     ''' <remarks></remarks>
     Sub Dispose() Implements IDependencyResolver.Dispose
 
-        Dim qtd As Integer = Container.Keys.Count - 1
-        For I As Integer = 0 To qtd
-            DisposeItens(Container(Container.Keys(I)))
-        Next
+        Dim atual As Dictionary(Of Type, List(Of Object)) = System.Threading.Interlocked.Exchange(Container, Nothing)
+        If atual Is Nothing Then Exit Sub
 
-        Container = Nothing
+        Dim qtd As Integer = atual.Keys.Count - 1
+        For I As Integer = 0 To qtd
+            DisposeItens(atual(atual.Keys(I)))
+        Next
     End Sub
     Private Sub DisposeItens(ByRef itens As List(Of Object))
         While itens IsNot Nothing AndAlso itens.Count > 0
@@ -115,8 +116,29 @@ Public Class ServicesHandler
     ''' <returns></returns>
     ''' <remarks></remarks>
     Public Function BeginScope() As IDependencyScope Implements IDependencyResolver.BeginScope
-        Return Me
+        Return New EscopoRequisicao(Me)
     End Function
+    Private Class EscopoRequisicao
+        Implements IDependencyScope
+
+        Private ReadOnly Raiz As ServicesHandler
+
+        Public Sub New(origem As ServicesHandler)
+            Raiz = origem
+        End Sub
+
+        Public Function GetService(serviceType As Type) As Object Implements IDependencyScope.GetService
+            Return Raiz.GetService(serviceType)
+        End Function
+
+        Public Function GetServices(serviceType As Type) As IEnumerable(Of Object) Implements IDependencyScope.GetServices
+            Return Raiz.GetServices(serviceType)
+        End Function
+
+        'Os services compartilhados são descartados apenas pelo resolver raiz.
+        Public Sub Dispose() Implements IDisposable.Dispose
+        End Sub
+    End Class
     Public Shared Function ControllerGetService(Of TInterface)() As Object
         Return GlobalConfiguration.Configuration.DependencyResolver.GetService(GetType(TInterface))
     End Function
