@@ -118,6 +118,8 @@ Public Class WebhookController
                 Else
                     response.Content = New StringContent($"<h2> {Status} </h2>")
                 End If
+            Else
+                response.Content = New StringContent("<h2> Dados da ordem de compra inválidos. </h2>")
             End If
 
             response.Content.Headers.ContentType = New System.Net.Http.Headers.MediaTypeHeaderValue("text/html")
