@@ -1360,7 +1360,7 @@ Partial Public Class rptEvolucaoSaldoDevedor
         Me.Label70.Height = 0.1519998!
         Me.Label70.HyperLink = Nothing
         Me.Label70.Left = 6.201!
-        Me.Label70.Name = "Label32"
+        Me.Label70.Name = "Label70"
         Me.Label70.Style = "font-size: 8.5pt; font-weight: bold; text-align: right"
         Me.Label70.Text = "Tot. Desconto/bônus corr."
         Me.Label70.Top = 0.6600002!
@@ -1640,7 +1640,7 @@ Partial Public Class rptEvolucaoSaldoDevedor
         Me.Label71.Height = 0.1519998!
         Me.Label71.HyperLink = Nothing
         Me.Label71.Left = 6.0!
-        Me.Label71.Name = "Label64"
+        Me.Label71.Name = "Label71"
         Me.Label71.Style = "color: Black; font-size: 8.5pt; font-weight: bold; text-align: center"
         Me.Label71.Text = "-"
         Me.Label71.Top = 0.6600002!
@@ -1989,6 +1989,7 @@ Partial Public Class rptEvolucaoSaldoDevedor
         CType(Me.Label51, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.Label31, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.Label32, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.Label70, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.Label33, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.Label54, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.Label55, System.ComponentModel.ISupportInitialize).EndInit()
@@ -2007,10 +2008,12 @@ Partial Public Class rptEvolucaoSaldoDevedor
         CType(Me.txtValorPreFin, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.Label62, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.Label64, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.Label71, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.Label65, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.txtTotalIndice, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.txtTotalPagoCliente, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.txtResFin, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.txtTotalCreditoCorrecao, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.txtSaldoAPagar, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.Label63, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.txtValorFinanciamento, System.ComponentModel.ISupportInitialize).EndInit()
