@@ -1569,7 +1569,7 @@ Partial Public Class rptPedidosComVinculo
         Me.PageSettings.Margins.Left = 0.1!
         Me.PageSettings.Margins.Right = 0.0!
         Me.PageSettings.Margins.Top = 0.2!
-        Me.PageSettings.Orientation = GrapeCity.ActiveReports.Document.Section.PageOrientation.Portrait
+        Me.PageSettings.Orientation = GrapeCity.ActiveReports.Document.Section.PageOrientation.Landscape
         Me.PageSettings.PaperHeight = 11.69291!
         Me.PageSettings.PaperKind = System.Drawing.Printing.PaperKind.A4
         Me.PageSettings.PaperWidth = 8.1!
