@@ -304,7 +304,7 @@ Public Class rptTitularesVendaSub
                     End Select
 
                     'Locação
-                Case 1, 2
+                Case 1, 2, 5
                     Select Case Fields("Tipo_CVen").Value
                         Case "0"
                             txtTipo.Text = "0 - Locatário"
