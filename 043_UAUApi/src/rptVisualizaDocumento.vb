@@ -85,7 +85,7 @@ Public Class rptVisualizaDocumento
             Dim filesize As Long
             ' FileMode.Open requires the template file to exist; a missing path throws here and
             ' the exception propagates to the caller.
-            Dim read As FileStream = New FileStream(imageFile, FileMode.Open)
+            Dim read As FileStream = New FileStream(imageFile, FileMode.Open, FileAccess.Read, FileShare.Read)
             Try
                 Dim r As BinaryReader = New BinaryReader(read)
                 'get the size of the file
