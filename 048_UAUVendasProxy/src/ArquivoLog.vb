@@ -237,6 +237,9 @@ Public Class ArquivoLog
     ' IDisposable
     Protected Overridable Sub Dispose(disposing As Boolean)
         If Not Me.disposedValue Then
+            If disposing Then
+                Me.cacheLock.Dispose()
+            End If
         End If
         Me.disposedValue = True
     End Sub
