@@ -99,7 +99,7 @@ Public Class BoletoFunctions
                 Loop
                 Return MensagemcompleraDeErro
             Catch ex As Exception
-                Return EventosValue.Message
+                Return If(EventosValue IsNot Nothing, EventosValue.Message, "")
             End Try
         End Get
     End Property
