@@ -119,6 +119,10 @@ Public Class CalcularParcelasDataFlow
                                                         CStr(ex.Message),
                                                         CStr(ex.StackTrace)), ex), True)
                         Next
+                        contadordeadlock = contadordeadlock + 1
+                        If contadordeadlock > 3 Then
+                            Throw
+                        End If
                     Catch ex As Exception
                         If (ControladorThreads.configuracaoParcelas.TipoCalculoReceberRecebida() = "ReceberRecebidaComPilha") Then
                             ControladorThreads.RegistrarExceptionThread(New ArgumentException(String.Format("Erro ao processar a pilha {0} Trace {1} ",
@@ -279,6 +283,8 @@ Public Class CalcularParcelasDataFlow
             buffer = Nothing
         Catch ex As Exception
             ControladorThreads.RegistrarExceptionThread(ex, True)
+        Finally
+            If cnSql IsNot Nothing Then cnSql.Close()
         End Try
 
     End Function
