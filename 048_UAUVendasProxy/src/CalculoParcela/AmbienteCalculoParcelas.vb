@@ -98,7 +98,7 @@ Public Class AmbienteCalculoParcelas
 
             ' Price interest applies when there is no delivery date or the delivery month comes
             ' after the visão month. A delivery in the same month as the visão does not count.
-            If DataEntrega = CDate(Nothing) OrElse CDate("01/" & DataEntrega.Month.ToString.PadLeft(2, "0") & "/" & DataEntrega.Year) > DataVisaoMes Then
+            If DataEntrega = CDate(Nothing) OrElse New Date(DataEntrega.Year, DataEntrega.Month, 1) > DataVisaoMes Then
                 JurosPrice = True
             End If
 
@@ -150,7 +150,7 @@ Public Class AmbienteCalculoParcelas
             Dim JurosPrice As Boolean = False
             Dim DataVisaoMes As New Date(DataVisao.Year, DataVisao.Month, 1) 'Data da visão
 
-            If DataEntrega = CDate(Nothing) OrElse CDate("01/" & DataEntrega.Month.ToString.PadLeft(2, "0") & "/" & DataEntrega.Year) > DataVisaoMes Then
+            If DataEntrega = CDate(Nothing) OrElse New Date(DataEntrega.Year, DataEntrega.Month, 1) > DataVisaoMes Then
                 JurosPrice = True
             End If
 
@@ -181,9 +181,9 @@ Public Class AmbienteCalculoParcelas
     Function LoadSQL(Sintaxe As String, Optional Tempo As Integer = 0, Optional ByVal UsarConexaoCompartilhada As Boolean = True, Optional ByVal conexao As UAUADODB.Connection = Nothing) As UAUADODB.Recordset
 
         Dim TempoAtual As Integer
+        Dim sqlConexao As UAUADODB.Connection = Nothing
         Try
 
-            Dim sqlConexao As UAUADODB.Connection
             ' The shared connection is used by default. Otherwise the given connection is used, or
             ' a new one is opened when none is given.
             If UsarConexaoCompartilhada = False Then
@@ -209,8 +209,8 @@ Public Class AmbienteCalculoParcelas
             Throw
 
         Finally
-            If UsarConexaoCompartilhada = False Then
-                ConexaoSQLCompartilhada.CommandTimeout = TempoAtual
+            If Tempo > 0 AndAlso sqlConexao IsNot Nothing Then
+                sqlConexao.CommandTimeout = TempoAtual
             End If
 
         End Try
@@ -219,9 +219,9 @@ Public Class AmbienteCalculoParcelas
 
     Sub ExecuteSQL(Sintaxe As String, Optional Tempo As Integer = 0, Optional ByRef quantidadeAlterada As Integer = 0, Optional ByVal UsarConexaoCompartilhada As Boolean = True, Optional ByVal novaConexao As UAUADODB.Connection = Nothing)
         Dim TempoAtual As Integer
+        Dim sqlConexao As UAUADODB.Connection = Nothing
 
         Try
-            Dim sqlConexao As UAUADODB.Connection
             If UsarConexaoCompartilhada = False Then
                 If novaConexao Is Nothing Then
                     sqlConexao = Talledex.UAU.DAL.UAUADODBUtil.OPENSqlConnection(New UAUADODB.Connection(), True, True)
@@ -238,17 +238,16 @@ Public Class AmbienteCalculoParcelas
             ' quantidadeAlterada returns to the caller the number of records affected.
             Dim resultado = sqlConexao.Execute(Sintaxe, quantidadeAlterada)
 
-            ' Only a connection opened by this call is closed; a connection passed in by the
-            ' caller and the shared connection stay open.
-            If UsarConexaoCompartilhada = False AndAlso novaConexao Is Nothing Then
-                sqlConexao.Close()
-            End If
-
         Catch ex As Exception
             Throw
         Finally
-            If UsarConexaoCompartilhada = False Then
-                ConexaoSQLCompartilhada.CommandTimeout = TempoAtual
+            If Tempo > 0 AndAlso sqlConexao IsNot Nothing Then
+                sqlConexao.CommandTimeout = TempoAtual
+            End If
+            ' Only a connection opened by this call is closed; a connection passed in by the
+            ' caller and the shared connection stay open.
+            If UsarConexaoCompartilhada = False AndAlso novaConexao Is Nothing AndAlso sqlConexao IsNot Nothing Then
+                sqlConexao.Close()
             End If
         End Try
     End Sub
@@ -260,6 +259,10 @@ Public Class AmbienteCalculoParcelas
     Protected Overridable Sub Dispose(disposing As Boolean)
         If Not Me.disposedValue Then
             If disposing Then
+                If _sqlConexaoCompartilhadaCalculo IsNot Nothing Then
+                    _sqlConexaoCompartilhadaCalculo.Close()
+                    _sqlConexaoCompartilhadaCalculo = Nothing
+                End If
             End If
 
         End If
