@@ -340,6 +340,7 @@ Namespace CalculoParcela
             Dim strValues As String = ""
             For Each ex In ErrosOcorridos
                 StrMsg = New Text.StringBuilder
+                strValues = ""
                 StrMsg.Append("Ocorreu um erro ao tentar gravar a seguinte parcela: DADOS = ")
 
                 For Each col In ex.ColumnsRow
