@@ -91,8 +91,9 @@ Public Class CalculoVendasSocketClient
             .StrFiltroComplementar = strFiltroComplementar,
             .BytPropostaVenda = bytPropostaVenda
         }
-        ' The reply is discarded, so its Success flag is never examined in this method.
-        SocketClient.SendRequest(10, requestModel, 1)
+        ' The reply's Success flag is checked, and a failure is raised as an Exception.
+        Dim resultJson As Object = JsonConvert.DeserializeObject(CType(SocketClient.SendRequest(10, requestModel, 1), String), GetType(ResultAction))
+        If resultJson Is Nothing OrElse Not resultJson.Success Then Throw New Exception(String.Format("Error: {0}", resultJson?.Message))
     End Sub
 
     Public Function InserirDescontoParcelaAntecipacao(ByVal dblValorParc As Double, ByVal dtCalculo As Date, ByVal dtVencimento As Date, ByVal dtInicioJuros As Date, ByVal bytTipoCalc As Byte, ByVal dblPorcVlrDesc As Double, ByVal blnHabitaSe As Boolean, ByVal strObra As String, ByVal intEmpresa As Short) As Double Implements ParcelasTempProxy.CalculoVendas.InserirDescontoParcelaAntecipacao
@@ -198,7 +199,7 @@ Public Class CalculoVendasSocketClient
             ' filled it, and it must still exist when this read runs.
             Dim sqlEntity As New Talledex.UAU.DAL.SqlClientEntity
             Try
-                rsRel = sqlEntity.LoadSqlRecordset("SELECT * FROM ##RelatorioFinImob", Nothing, UAUADODB.CommandTypeEnum.adCmdStoredProc)
+                rsRel = sqlEntity.LoadSqlRecordset("SELECT * FROM ##RelatorioFinImob", Nothing, UAUADODB.CommandTypeEnum.adCmdText)
             Catch ex As Exception
                 ' A failed load leaves rsRel as Nothing while the method still returns True,
                 ' so callers must test rsRel as well as the return value.
