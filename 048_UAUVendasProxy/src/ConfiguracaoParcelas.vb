@@ -280,6 +280,7 @@ Public MustInherit Class ConfiguracaoParcelas : Implements IConfiguracaoParcelas
             ' The DROP runs only when the lookup found the table, so a missing table is not an
             ' error.
             If Not (Ambiente.LoadSQL(sSQL.ToString, 0, True, Nothing).EOF) Then
+                sSQL = New Text.StringBuilder()
                 sSQL.AppendFormat("DROP TABLE {0} ", NomeTabelaCriada)
                 Ambiente.ExecuteSQL(sSQL.ToString, 0, 0, False, Nothing)
             End If
