@@ -36,6 +36,7 @@ Partial Public Class ConfiguracaoParcelasReceberRecebida
     Private _taskProcessamentoAtual As New List(Of Task)
     Private _QuantidadeVendasPorThread As Integer
     Private _threadServico As Threading.Thread
+    Private _servicoSuspenso As Boolean
     Private _sintaxCriacaoTabela As String
     Private _gravarLog As Boolean
     Private _conexaoCompartilhada As IPersistence
@@ -447,7 +448,7 @@ Partial Public Class ConfiguracaoParcelasReceberRecebida
             Dim queryMontaParcelas As Object = MontaConsultaParcelasASeremProcessadasAdicionandoRegrasDeNegocio(nomeTabelaIntermediaria)
             'Busca o dataTable
             Dim dataTableParaCalculo As DataTable = persistenceThread.RetornaDataTableFromSQL(queryMontaParcelas)
-            _QuantidadeTotalParcelas += dataTableParaCalculo.Rows.Count
+            Interlocked.Add(_QuantidadeTotalParcelas, dataTableParaCalculo.Rows.Count)
             'Excluindo tabela temporaria
             persistenceThread.Execute($"DROP TABLE  {nomeTabelaIntermediaria}")
             persistenceThread.Execute($"DROP TABLE  {nomeTabelaAuxiliarPreenchimentoTabProtheus}")
@@ -494,6 +495,10 @@ Partial Public Class ConfiguracaoParcelasReceberRecebida
     Private Sub ExecutaServicoConsulta()
         Try
             While True
+                If Volatile.Read(_servicoSuspenso) Then
+                    Threading.Thread.Sleep(500)
+                    Continue While
+                End If
                 AddFeedbackParaSuporte(String.Format("Realizando Execução de serviço de consulta valor de redimensionar {0}", _pilhaParcelasVendas.Count))
                 If _taskProcessamentoAtual.Count >= QUANTIDADE_MAXIMA_THREAD Then
                     SyncLock _taskProcessamentoAtual
@@ -524,7 +529,9 @@ Partial Public Class ConfiguracaoParcelasReceberRecebida
                 End If
             End SyncLock
         Catch ex As Exception
-            _taskProcessamentoAtual.Clear()
+            SyncLock _taskProcessamentoAtual
+                _taskProcessamentoAtual.Clear()
+            End SyncLock
             Throw
         End Try
     End Sub
@@ -543,7 +550,9 @@ Partial Public Class ConfiguracaoParcelasReceberRecebida
                             End SyncLock
                             If chaveItem Is Nothing Then Continue For
                             OnFeedBack(String.Format("Chave processada {0}", chaveItem.ChaveVendasEmProcessamento))
-                            _taskProcessamentoAtual.Add(Task.Run(Sub() Me.ProcessaVendasPorParametro(chaveItem)))
+                            SyncLock _taskProcessamentoAtual
+                                _taskProcessamentoAtual.Add(Task.Run(Sub() Me.ProcessaVendasPorParametro(chaveItem)))
+                            End SyncLock
                         Next
                     End If
                 End If
@@ -766,7 +775,7 @@ Partial Public Class ConfiguracaoParcelasReceberRecebida
     End Function
 
     Public Overrides Sub PreencheQuantidadeTotalParcelasCalculadas(quantidadeParcelasCalculadas As Integer)
-        _QuantidadeTotalParcelasCalculadas += Math.Abs(quantidadeParcelasCalculadas)
+        Interlocked.Add(_QuantidadeTotalParcelasCalculadas, Math.Abs(quantidadeParcelasCalculadas))
     End Sub
 
     Public Overrides ReadOnly Property TerminouDeCarregarParcelasNaTabelaTemporaria As Boolean
@@ -774,7 +783,7 @@ Partial Public Class ConfiguracaoParcelasReceberRecebida
             SyncLock _vendasRestantes
                 Dim result = _vendasRestantes.Count = 0 AndAlso _pilhaParcelasVendas.Count = 0
                 If result AndAlso _threadServico IsNot Nothing Then
-                    _threadServico.Suspend()
+                    Volatile.Write(_servicoSuspenso, True)
                 End If
                 Return result
             End SyncLock
