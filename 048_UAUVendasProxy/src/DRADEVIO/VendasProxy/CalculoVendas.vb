@@ -333,8 +333,8 @@ GROUP BY Dados.CodEmp_cfg"
         ' This code added by Visual Basic to correctly implement the disposable pattern.
         Public Sub Dispose() Implements IDisposable.Dispose
             ' Do not change this code.  Put cleanup code in Dispose(disposing As Boolean) above.
-            Ambiente.Dispose()
-            ' Ambiente is disposed above on every call, so an instance passed to the constructor
+            If Ambiente IsNot Nothing Then Ambiente.Dispose()
+            ' Ambiente, when set, is disposed above on every call, so an instance passed to the constructor
             ' must not be used after this object is disposed.
             Dispose(True)
             GC.SuppressFinalize(Me)
