@@ -95,9 +95,9 @@ Public Class ExecutorCalcParcelaProUAU
                 Exit Sub
             End If
 
-            ' Positions are fixed (0 to 27). Positions 19 to 22 and 27 come from the
-            ' early-payment result, all others from the current result. Position 6 is written
-            ' as MM/dd/yyyy.
+            ' Positions are fixed (0 to 26), one per column of ContasReceberCalc. Positions 19
+            ' to 22 and 26 come from the early-payment result, all others from the current
+            ' result. Position 6 is written as MM/dd/yyyy.
             InsereParcelaCalculada(New Object() {
                                 ParcelaCalculada.lngEmpresa,       '0
                                 ParcelaCalculada.strObra,
