@@ -383,7 +383,7 @@ Public Class ExecutorCalcParcelaReceberRecebida
             If Not String.IsNullOrEmpty(CheckValue(linha("ComoParc_Prc"), "")) Then
                 Dim CalculoPrice As clsJurosPriceCalc
                 ' The second argument is True only when JurContrato_Ven equals 1.
-                CalculoPrice = GerenciadoraParcelas.RetornaValorPriceRecebido(linha, CheckValue(linha("JurContrato_Ven"), "") = 1)
+                CalculoPrice = GerenciadoraParcelas.RetornaValorPriceRecebido(linha, CheckValue(linha("JurContrato_Ven"), 0) = 1)
                 ParcelaCalculada.dblValPrincReal = CalculoPrice.dblPrincReal
                 ParcelaCalculada.dblValJurosReal = CalculoPrice.dblJurosReal
             End If
