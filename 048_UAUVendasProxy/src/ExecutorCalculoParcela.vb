@@ -232,6 +232,7 @@ Public MustInherit Class ExecutorCalculoParcela
         Dim Sep As String = ""
         For Each ChItem In ErrosOcorridos
             Dim strMsg As New StringBuilder
+            Sep = ""
             strMsg.Append("Ocorreu um erro ao tentar gravar a seguinte parcela: DADOS = ")
             For Each ColumnItem In ChItem.ColumnsRow
                 strMsg.AppendFormat("{3}[{0}:{1}:{2}]", ColumnItem.ColumnName, ColumnItem.ColumnValue, ColumnItem.ColumnType.Name, Sep)
