@@ -111,9 +111,9 @@ Imports Talledex.UAU.DAL
         Dim tesfa = New String(tarefaLog.Select(Function(c) CChar(IIf(invalid.Contains(c), "_", c))).ToArray)
 
         ' The ID is a 14-digit timestamp, then the task name with spaces turned into
-        ' underscores, then a GUID. The GUID keeps IDs unique within the same second. Only
-        ' spaces are replaced.
-        IDTarefa = getGataHora.ToString("ddMMyyyyHHmmss") & tarefaLog.Replace(" ", "_") & System.Guid.NewGuid.ToString
+        ' underscores, then a GUID. The GUID keeps IDs unique within the same second. Characters
+        ' invalid in a path are also replaced with underscores.
+        IDTarefa = getGataHora.ToString("ddMMyyyyHHmmss") & tesfa.Replace(" ", "_") & System.Guid.NewGuid.ToString
 
     End Sub
 
