@@ -18,9 +18,10 @@ Public Class RelDemonstrativoIRPFSocketClient
             .TiposParcelas = strTiposParcelas
         }
         Dim resultJson As Object = JsonConvert.DeserializeObject(CType(SocketClient.SendRequest(0, requestModel, 4), String), GetType(SocketClient.ResultAction))
-        ' Success is not checked here. A failed reply returns its Body instead of throwing,
-        ' and Nothing comes back only when the reply deserializes to Nothing.
+        ' A failed reply throws with the service's message, and Nothing comes back only
+        ' when the reply deserializes to Nothing.
         If resultJson Is Nothing Then Return Nothing
+        If Not resultJson.Success Then Throw New Exception(String.Format("Error: {0}", resultJson.Message))
         Return resultJson.Body
     End Function
 
@@ -31,9 +32,9 @@ Public Class RelDemonstrativoIRPFSocketClient
             .TiposParcelas = strTiposParcelas
         }
         Dim resultJson As Object = JsonConvert.DeserializeObject(CType(SocketClient.SendRequest(1, requestModel, 4), String), GetType(SocketClient.ResultAction))
-        ' As above, Success is not checked, so a failed reply's Body is returned to the
-        ' caller.
+        ' As above, a failed reply throws instead of returning its Body to the caller.
         If resultJson Is Nothing Then Return Nothing
+        If Not resultJson.Success Then Throw New Exception(String.Format("Error: {0}", resultJson.Message))
         Return resultJson.Body
     End Function
 
