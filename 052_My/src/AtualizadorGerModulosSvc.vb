@@ -35,10 +35,8 @@ Public Class AtualizadorGerModulosSvc
                     Try
                         VersaoNova = ManipulaçãoArquivos.ObterVersaoArquivo(item)
                         VersaoAtual = ManipulaçãoArquivos.ObterVersaoArquivo(My.Application.Info.DirectoryPath & "\" & Path.GetFileName(item))
-                        VersaoAtual = VersaoAtual.Replace(".", "")
-                        VersaoNova = VersaoNova.Replace(".", "")
 
-                        If Convert.ToInt32(VersaoAtual) < Convert.ToInt32(VersaoNova) Then
+                        If String.IsNullOrEmpty(VersaoAtual) OrElse (Not String.IsNullOrEmpty(VersaoNova) AndAlso New Version(VersaoAtual) < New Version(VersaoNova)) Then
                             FileCopy(item, My.Application.Info.DirectoryPath & "\" & Path.GetFileName(item))
                         End If
                     Catch ex As Exception
@@ -47,8 +45,7 @@ Public Class AtualizadorGerModulosSvc
 
                 Next
 
-                IniciarSErvicoGerModulos()
-                Return True
+                Return IniciarSErvicoGerModulos()
             Else
 
                 'gera um erro informando que o GerModulos não pode ser terminado
@@ -61,6 +58,11 @@ Public Class AtualizadorGerModulosSvc
             End If
 
         Catch ex As Exception
+            Try
+                IniciarSErvicoGerModulos()
+            Catch exInicio As Exception
+                ObJetoREtornoCallback().NotificarEvento2(New AcaoDetalhes(TipoAcaoNoficada.ErroOcorrido, exInicio.Message))
+            End Try
             ObJetoREtornoCallback().NotificarEvento2(New AcaoDetalhes(TipoAcaoNoficada.ErroOcorrido, ex.Message))
         End Try
 
@@ -99,8 +101,6 @@ Public Class AtualizadorGerModulosSvc
                 End If
 
                 ContadorTentativas += 1
-
-                ContadorTentativas += 1
             Loop While (ContadorTentativas) <= 3
 
             GerModulosServiceController = New ServiceController()
@@ -136,8 +136,6 @@ Public Class AtualizadorGerModulosSvc
                 Else
                     Exit Do
                 End If
-
-                ContadorTentativas += 1
 
                 ContadorTentativas += 1
             Loop While (ContadorTentativas) <= 3
