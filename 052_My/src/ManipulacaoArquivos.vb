@@ -49,7 +49,7 @@ Public Class ManipulacaoArquivos
     Public Function ExecutarArquivo(ByVal caminho As String, ByVal arquivo As String, Optional ByVal argumentos As String = Nothing) As Boolean
         Try
             Dim Sucesso As Boolean = True
-            Dim proc As New Process
+            Using proc As New Process
             Dim startInfo As New ProcessStartInfo
 
             startInfo.FileName = caminho.TrimEnd("\") & "\" & arquivo
@@ -71,6 +71,7 @@ Public Class ManipulacaoArquivos
                 Case 5 'Erro 5. ERROR_ACCESS_DENIED
                     Return False
             End Select
+            End Using
 
             Return Sucesso
         Catch ex As Exception
@@ -127,7 +128,9 @@ Public Class ManipulacaoArquivos
                         System.IO.File.Copy(arq.FullName, ArquivoDestino, True)
                     Else
                         If ArquivoDestino.Split("\").Last <> "bkp" And ArquivoDestino.Split("\").Last <> "temp" Then
-                            CopiarArquivos(arq.FullName, ArquivoDestino)
+                            If Not CopiarArquivos(arq.FullName, ArquivoDestino) Then
+                                TerminouComsucesso = False
+                            End If
                         End If
                     End If
                 Next
