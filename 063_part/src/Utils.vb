@@ -102,11 +102,11 @@ Public Class Utils
                 Return True
             End If
 
-            Dim versaoOrgiem As String = GetSoNumeros(BuscarVersaoArquivo(CaminhoOrigem, NomeArquivo))
-            Dim versaoDestino As String = GetSoNumeros(BuscarVersaoArquivo(CaminhoDestino, NomeArquivo))
+            Dim versaoOrgiem As String = BuscarVersaoArquivo(CaminhoOrigem, NomeArquivo)
+            Dim versaoDestino As String = BuscarVersaoArquivo(CaminhoDestino, NomeArquivo)
 
-            ' CLng throws OverflowException when the digit string exceeds the Long range.
-            If CLng(versaoOrgiem) > CLng(versaoDestino) Then
+            ' The versions are compared part by part, so 1.3 is newer than 1.2.10.
+            If CompararVersoes(versaoOrgiem, versaoDestino) > 0 Then
                 Return True
             End If
 
@@ -116,6 +116,17 @@ Public Class Utils
             ValidarErrosLog(ex, "ExisteNovaVersaoArquivo")
             Throw
         End Try
+    End Function
+
+    Public Shared Function CompararVersoes(v1 As String, v2 As String) As Integer
+        Dim p1() As String = v1.Split("."c)
+        Dim p2() As String = v2.Split("."c)
+        For i As Integer = 0 To Math.Max(p1.Length, p2.Length) - 1
+            Dim n1 As Long = If(i < p1.Length, CLng(GetSoNumeros(p1(i))), 0L)
+            Dim n2 As Long = If(i < p2.Length, CLng(GetSoNumeros(p2(i))), 0L)
+            If n1 <> n2 Then Return n1.CompareTo(n2)
+        Next
+        Return 0
     End Function
 
     Public Shared Function ExisteArquivoComDataMaisNova(CaminhoOrigem As String, CaminhoDestino As String, NomeArquivo As String) As Boolean
@@ -318,6 +329,8 @@ Public Class Utils
             If param.StartsWith(Parametro, True, Nothing) Then
                 If blnRemoverParametro Then
                     BuscaParametro = param.Remove(0, Parametro.Length)
+                Else
+                    BuscaParametro = param
                 End If
                 BuscaParametro = BuscaParametro.Trim
                 Exit For
@@ -336,11 +349,10 @@ Public Class Utils
                 ' Unlike BuscaParametro, this prefix test is case-sensitive.
                 If param.StartsWith(PArametro) Then
                     If blnRemoverParametro Then
-                        param.Remove(0, PArametro.Length)
+                        param = param.Remove(0, PArametro.Length)
                     End If
 
-                    ' Substring(1) drops the first character of each matching entry.
-                    ArrayList.Add(param.Substring(1).Trim)
+                    ArrayList.Add(param.Trim)
 
                 End If
             Next
