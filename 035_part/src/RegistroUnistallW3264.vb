@@ -68,8 +68,7 @@ Public Class RegistroUnistallW3264
                 lista = GetObjetos32bits(nome)
             End If
             If lista.Count > 0 Then
-                Dim maisantiga_versao As Long = (From x In lista Select CLng(Utils.GetSoNumeros(x.Versao))).Max
-                Return CLng(Utils.GetSoNumeros(versao)) > maisantiga_versao
+                Return lista.All(Function(x) Utils.CompararVersoes(If(versao, ""), If(x.Versao, "")) > 0)
             Else
                 Return True
             End If

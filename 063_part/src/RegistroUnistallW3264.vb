@@ -123,11 +123,9 @@ Public Class RegistroUnistallW3264
                 objetosInstalados = GetObjetos32bits(nome)
             End If
             If objetosInstalados.Count > 0 Then
-                ' Takes the highest installed version, and the new one must be strictly greater,
-                ' so the same version answers False. CLng throws if GetSoNumeros gives a
-                ' non-numeric result, and the error is logged and rethrown.
-                Dim v As Long = objetosInstalados.Max(Function(x) CLng(GetSoNumeros(x.Versao)))
-                Return CLng(GetSoNumeros(versao)) > v
+                ' The new version must be strictly greater, part by part, than every installed
+                ' one, so the same version answers False.
+                Return objetosInstalados.All(Function(x) CompararVersoes(If(versao, ""), If(x.Versao, "")) > 0)
             Else
                 ' Nothing installed under this name means any version may be installed.
                 Return True
