@@ -75,7 +75,7 @@ Public Class CmdTypeLibery
 
                 vetAquivos = GerModulos.ExtrairInfoArquivos(Me.Parametros)
             Catch ex As Exception
-                Throw New Exception("Erro ao interpretar os comandos")
+                Throw New Exception("Erro ao interpretar os comandos", ex)
             End Try
 
             OnExecutarAcao("Buscando Informações dos arquivos...")
