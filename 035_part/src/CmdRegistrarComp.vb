@@ -84,9 +84,9 @@ Public Class CmdRegistrarComp
                 If Me.Parametros.IndexOf("SegundoLogin") > 0 Then FlagSegundoLogin = True
 
             Catch ex As Exception
-                ' Any parsing failure becomes this one generic message; the inner exception is not
-                ' kept.
-                Throw New Exception("Erro ao interpretar os comandos")
+                ' Any parsing failure becomes this one generic message, with the cause as its inner
+                ' exception.
+                Throw New Exception("Erro ao interpretar os comandos", ex)
 
             End Try
 
@@ -285,7 +285,7 @@ Public Class CmdRegistrarComp
     ''' any other code returns normally.
     ''' </summary>
     Private Sub RegistrarArquivosComTLB(ByVal strCaminho As String, ByVal nomeArquivo As String, ByVal Desregistrar As Boolean, ByVal ComCodeBase As Boolean)
-        Dim proc As Process
+        Dim proc As Process = Nothing
         Dim startInfo As ProcessStartInfo
         Dim strArquivoOrigem As String
         Dim strErro As String = ""
@@ -324,6 +324,8 @@ Public Class CmdRegistrarComp
         Catch ex As Exception
             Throw ex
 
+        Finally
+            If proc IsNot Nothing Then proc.Dispose()
         End Try
     End Sub
 
@@ -334,7 +336,7 @@ Public Class CmdRegistrarComp
     ''' </summary>
     Private Sub RegistrarArquivosRegsvr32(ByVal strcaminho As String, ByVal arquivo As ArquivoInfo, ByVal Desregistrar As Boolean)
 
-        Dim proc As Process
+        Dim proc As Process = Nothing
         Dim startInfo As ProcessStartInfo
         Dim strArquivoOrigem As String
         Dim strErro As String = ""
@@ -372,6 +374,8 @@ Public Class CmdRegistrarComp
         Catch ex As Exception
             strErro &= "Falha tentando registrar arquivo " & arquivo.Nome & ex.Message
 
+        Finally
+            If proc IsNot Nothing Then proc.Dispose()
         End Try
         If strErro <> "" Then
             Throw New Exception(strErro)

@@ -60,7 +60,7 @@ Imports System.Diagnostics
             Dim TipoPesquisa As Integer = Me.Parametros.IndexOf("SegundoLogin")
 
         Catch ex As Exception
-            Throw New Exception("Erro ao interpretar os comandos")
+            Throw New Exception("Erro ao interpretar os comandos", ex)
         End Try
 
 
@@ -216,11 +216,10 @@ Imports System.Diagnostics
 
         Private Sub RegistrarArquivosComTLB(ByVal strCaminho As String, ByVal nomeArquivo As String, ByVal Desregistrar As Boolean, ByVal ComCodeBase As Boolean)
             Try
-                Dim MyProcess As Process
                 Dim MyStartInfo As ProcessStartInfo
 
                 Dim arquivo As String = """" & strCaminho & "\" & nomeArquivo & """"
-                MyProcess = New Process
+                Using MyProcess As New Process
                 MyStartInfo = New ProcessStartInfo
                 MyStartInfo.FileName = StartUP.GetNetFrameworkDirectory() & "regasm.exe"
                 If Desregistrar Then
@@ -242,13 +241,14 @@ Imports System.Diagnostics
                     Case 5
                         Throw New UnauthorizedAccessException("Não tem permissão!")
                 End Select
+                End Using
             Catch ex As Exception
                 Throw ex
             End Try
         End Sub
 
         Private Sub RegistrarArquivosRegsvr32(ByVal strcaminho As String, ByVal arquivo As ArquivoInfo, ByVal Desregistrar As Boolean)
-            Dim MyProcess As Process
+            Dim MyProcess As Process = Nothing
             Dim MyStartInfo As ProcessStartInfo
             Dim nmArquivo As String
             Dim msgErro As String = ""
@@ -283,6 +283,8 @@ Imports System.Diagnostics
                 End Select
             Catch ex As Exception
                 msgErro = msgErro & "Falha tentando registrar arquivo " & arquivo.Nome & ex.Message
+            Finally
+                If MyProcess IsNot Nothing Then MyProcess.Dispose()
             End Try
             If msgErro <> "" Then
                 Throw New Exception(msgErro)
