@@ -24,7 +24,7 @@ Public Class CmdRegistrarActiveX
             Dim TipoPesquisa As Integer = Me.Parametros.IndexOf("SegundoLogin")
 
         Catch ex As Exception
-            Throw New Exception("Erro ao interpretar os comandos")
+            Throw New Exception("Erro ao interpretar os comandos", ex)
         End Try
 
 
@@ -39,7 +39,7 @@ Public Class CmdRegistrarActiveX
         Catch ex As UnauthorizedAccessException
             Throw
         End Try
-        Return False
+        Return True
     End Function
 
 #Region "Register test"
@@ -81,6 +81,8 @@ Public Class CmdRegistrarActiveX
                 End Select
             Catch ex As Exception
                 msgErro = msgErro & "Falha tentando registrar arquivo " & reader.Nome & ex.Message
+            Finally
+                If MyProcess IsNot Nothing Then MyProcess.Dispose()
             End Try
         Next
 
