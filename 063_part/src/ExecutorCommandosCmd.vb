@@ -56,7 +56,7 @@ Public Class CmdTypeLibery
                 End If
                 vetArquivos = GerModulos.ExtrairInfoArquivos(Me.Parametros)
             Catch ex As Exception
-                Throw New Exception("Erro ao interpretar os comandos")
+                Throw New Exception("Erro ao interpretar os comandos", ex)
             End Try
 
             OnExecutarAcao("Buscando Informações dos arquivos...")
@@ -163,7 +163,7 @@ Public Class CmdTypeLibery
         Private Sub RegistrarArquivosTypeLibery(ByVal strCaminho As String, ByVal nomeArquivo As String)
             Try
 
-                Dim objProcesso As New Process
+                Using objProcesso As New Process
                 Dim processInfo As New ProcessStartInfo
 
                 ' The path is quoted so a folder with spaces reaches the tool as one argument.
@@ -196,6 +196,7 @@ Public Class CmdTypeLibery
                     Case 5
                         Throw New UnauthorizedAccessException("Não tem permissão!")
                 End Select
+                End Using
 
 
             Catch ex As Exception
@@ -305,17 +306,17 @@ Public Class DLLRegister
     End Sub
 
     'Função que verifica se o DLL existe
-    Private Declare Function FreeLibrary Lib "kernel32" (ByVal hLibModule As Integer) As Long
-    Private Declare Function LoadLibrary Lib "kernel32" Alias "LoadLibraryA" (ByVal lpLibFileName As String) As Integer
+    Private Declare Function FreeLibrary Lib "kernel32" (ByVal hLibModule As IntPtr) As Long
+    Private Declare Function LoadLibrary Lib "kernel32" Alias "LoadLibraryA" (ByVal lpLibFileName As String) As IntPtr
 
     Public Shared Function IsDLLAvailable(ByVal DllFilename As String) As Boolean
         Try
-            Dim lngResult As Integer
+            Dim lngResult As IntPtr
             ' Loading the file as a library shows that it exists and is loadable. The library's
             ' entry point runs during this check.
             lngResult = LoadLibrary(DllFilename)
             ' Make sure we got a valid handle to the module.
-            If lngResult > 32 Then
+            If lngResult <> IntPtr.Zero Then
                 ' Valid handle value... free the library. '
                 Try
                     FreeLibrary(lngResult)
