@@ -219,7 +219,8 @@ Public Class GerArquivosIni
         Return Me.LerChave(My.Computer.FileSystem.CombinePath(strCaminhoUAUBD, "uaubd.ini"), "SQL Server", strNomeChave)
     End Function
     Public Sub GravarChaveUAUBD(ByVal strCaminhoUAUBD As String, ByVal ChaveAGravar As GerArquivosIni.UAUBDChave, ByVal strValor As String)
-        Me.GravarChave(My.Computer.FileSystem.CombinePath(strCaminhoUAUBD, "uaubd.ini"), "SQL Server", Me.NomeChave(ChaveAGravar), strValor)
+        Dim Gravado As Integer = Me.GravarChave(My.Computer.FileSystem.CombinePath(strCaminhoUAUBD, "uaubd.ini"), "SQL Server", Me.NomeChave(ChaveAGravar), strValor)
+        If Gravado = 0 Then Throw New Exception("Não foi possível gravar a chave no arquivo uaubd.ini.")
     End Sub
     Private Function NomeChave(ByVal Chave As GerArquivosIni.UAUBDChave) As String
 
