@@ -52,7 +52,8 @@ Namespace UAU.Utils
         End Function
 
         Public Sub GravarChaveUAUBD(strCaminhoUAUBD As String, ChaveAGravar As UAUBDChave, strValor As String)
-            GravarChave(My.Computer.FileSystem.CombinePath(strCaminhoUAUBD, "uaubd.ini"), "SQL Server", NomeChave(ChaveAGravar), strValor)
+            Dim Gravado As Integer = GravarChave(My.Computer.FileSystem.CombinePath(strCaminhoUAUBD, "uaubd.ini"), "SQL Server", NomeChave(ChaveAGravar), strValor)
+            If Gravado = 0 Then Throw New Exception("Não foi possível gravar a chave no arquivo uaubd.ini.")
         End Sub
 
         Private Function NomeChave(Chave As UAUBDChave) As String
