@@ -56,7 +56,7 @@ Public Class ManipulacaoArquivos
     ''' </summary>
     Public Function ExecutarArquivo(ByVal caminho As String, ByVal arquivo As String, Optional ByVal argumentos As String = Nothing) As Boolean
         Try
-            Dim ProcessoExecucao As New Process()
+            Using ProcessoExecucao As New Process()
             Dim StartInfo As New ProcessStartInfo()
             StartInfo.FileName = caminho.TrimEnd("\") & "\" & arquivo
             StartInfo.WorkingDirectory = caminho.TrimEnd("\")
@@ -83,6 +83,7 @@ Public Class ManipulacaoArquivos
                 Case Else
                     Return True
             End Select
+            End Using
         Catch ex As Exception
             Return False
         End Try
@@ -145,7 +146,9 @@ Public Class ManipulacaoArquivos
                         ' Subfolders named exactly "bkp" or "temp" are skipped at every level; the
                         ' match is case-sensitive.
                         If Not destName.Split("\").Last = "bkp" And Not destName.Split("\").Last = "temp" Then
-                            CopiarArquivos(fInfo.FullName, destName)
+                            If Not CopiarArquivos(fInfo.FullName, destName) Then
+                                ret = False
+                            End If
                         End If
                     End If
                 Next
