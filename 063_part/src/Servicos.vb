@@ -43,10 +43,8 @@ Public Class Servicos
                 If VerificarServicoExiste(SERVICOGERMODULOS) Then
                     versaoGerModulos = manipularArquivos.ObterVersaoArquivo(System.IO.Path.Combine(System.Environment.GetFolderPath(System.Environment.SpecialFolder.ProgramFilesX86), DIRETORIOINSTALACAOGERMODULOS, EXESERVICOGERMODULOS))
                     versaoAtualizador = manipularArquivos.ObterVersaoArquivo(System.IO.Path.Combine(caminhoAtualizador, GERMODULOSATUALIZADOR))
-                    Dim versaoGerModulosStr As String = versaoGerModulos.Replace(".", "")
-                    versaoAtualizador = versaoAtualizador.Replace(".", "")
                     ' The updater runs only when the installed service is strictly older.
-                    If System.Convert.ToInt32(versaoGerModulosStr) < System.Convert.ToInt32(versaoAtualizador) Then
+                    If String.IsNullOrEmpty(versaoGerModulos) OrElse (Not String.IsNullOrEmpty(versaoAtualizador) AndAlso New System.Version(versaoGerModulos) < New System.Version(versaoAtualizador)) Then
                         resultado = AtualizarServicoGerModulos(caminhoAtualizador, System.IO.Path.Combine(System.Environment.GetFolderPath(System.Environment.SpecialFolder.ProgramFilesX86), DIRETORIOINSTALACAOGERMODULOS), GERMODULOSATUALIZADOR)
                         If Not resultado.Sucesso Then
                             Return resultado
