@@ -44,11 +44,9 @@ Public Class Servicos
                 If Me.VerificarServicoExiste(SERVICOGERMODULOS) Then   'update service and app
                     versaoInstalada = manipulacaoArquivos.ObterVersaoArquivo(System.IO.Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.ProgramFilesX86), DIRETORIOINSTALACAOGERMODULOS, EXESERVICOGERMODULOS))
                     versaoAtualizada = manipulacaoArquivos.ObterVersaoArquivo(Path.Combine(caminhoAtualizador, GERMODULOSATUALIZADOR))
-                    Dim versaoInstaladaAux As String = versaoInstalada.Replace(".", "")
-                    versaoAtualizada = versaoAtualizada.Replace(".", "")
                     ' The updater runs only when its version is strictly greater. Equal versions
                     ' leave the installed service untouched.
-                    If Convert.ToInt32(versaoInstaladaAux) < Convert.ToInt32(versaoAtualizada) Then
+                    If String.IsNullOrEmpty(versaoInstalada) OrElse (Not String.IsNullOrEmpty(versaoAtualizada) AndAlso New System.Version(versaoInstalada) < New System.Version(versaoAtualizada)) Then
                         resultadoExecucao = Me.AtualizarServicoGerModulos(caminhoAtualizador, Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.ProgramFilesX86), DIRETORIOINSTALACAOGERMODULOS), GERMODULOSATUALIZADOR)
                         If Not resultadoExecucao.Sucesso Then Return resultadoExecucao
                     End If
