@@ -18,6 +18,7 @@ End Interface
 Public Class WcfRegCompsClient
 
     Dim REgistradorDRADEVIO As IRegDRADEVIOComp
+    Dim FabricaCanal As DuplexChannelFactory(Of IRegDRADEVIOComp)
     Dim Parametros As String
     Dim iniciado As Boolean = False
     Event AcaoExecutada(ByVal Acao As String)
@@ -42,6 +43,8 @@ Public Class WcfRegCompsClient
         Binding.SendTimeout = New TimeSpan(0, 30, 0)
 
         Dim C As New DuplexChannelFactory(Of IRegDRADEVIOComp)(Registrador, Binding, New EndpointAddress("net.tcp://localhost:8731/GerModulosSvc/RegUAUComp"))
+        If FabricaCanal IsNot Nothing Then FabricaCanal.Abort()
+        FabricaCanal = C
         REgistradorDRADEVIO = C.CreateChannel
         Return ""
 
