@@ -16,6 +16,7 @@ End Interface
 Public Class WcfExecutaSetupDRADEVIOClient
 
     Dim REgistradorDRADEVIO As IExecutaSetupDRADEVIO
+    Dim FabricaCanal As DuplexChannelFactory(Of IExecutaSetupDRADEVIO)
     Dim Parametros As String
     Dim iniciado As Boolean = False
     Event AcaoExecutada(ByVal Acao As String)
@@ -44,6 +45,8 @@ Public Class WcfExecutaSetupDRADEVIOClient
         Binding.SendTimeout = New TimeSpan(1, 30, 0)
 
         Dim C As New DuplexChannelFactory(Of IExecutaSetupDRADEVIO)(Registrador, Binding, New EndpointAddress("net.tcp://localhost:8734/GerModulosSvc/ExecutaSetupUAU"))
+        If FabricaCanal IsNot Nothing Then FabricaCanal.Abort()
+        FabricaCanal = C
         REgistradorDRADEVIO = C.CreateChannel
         Return ""
 
