@@ -9,6 +9,8 @@ Public Class WcfAtualizarUauWebClient
 
     Private AtualizadorUauWeb As IAtualizarUauWeb
     Private AtualizadorGermodulos As IAtualizadorGerModulosSvc
+    Private FabricaUauWeb As DuplexChannelFactory(Of IAtualizarUauWeb)
+    Private FabricaGermodulos As DuplexChannelFactory(Of IAtualizadorGerModulosSvc)
     Private Parametros As String, ArquivoSVC() As String
     Private dirFisico() As String
     Private dirVirtual() As String
@@ -32,6 +34,8 @@ Public Class WcfAtualizarUauWebClient
             ' The address must match the endpoint the update service listens on.
             Dim canal As New DuplexChannelFactory(Of IAtualizarUauWeb)(callBack, Tcp, New EndpointAddress("net.tcp://localhost:8733/GerModulosSvc/AtualizarUauWeb"))
             AtualizadorUauWeb = canal.CreateChannel
+            If FabricaUauWeb IsNot Nothing Then FabricaUauWeb.Abort()
+            FabricaUauWeb = canal
             Return ""
         Catch ex As Exception
             Throw
@@ -51,6 +55,8 @@ Public Class WcfAtualizarUauWebClient
             Tcp.SendTimeout = New TimeSpan(1, 30, 0)
             Dim canal As New DuplexChannelFactory(Of IAtualizadorGerModulosSvc)(callBack, Tcp, New EndpointAddress("net.tcp://localhost:8736/MonitorUAUsvc/AtualizadorGerModulosSvc"))
             AtualizadorGermodulos = canal.CreateChannel
+            If FabricaGermodulos IsNot Nothing Then FabricaGermodulos.Abort()
+            FabricaGermodulos = canal
             Return ""
         Catch ex As Exception
             Throw
