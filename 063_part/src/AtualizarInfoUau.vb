@@ -355,7 +355,7 @@ Public Class AtualizarInfoUau
             WindowsApi.WTSQueryUserToken(WindowsApi.WTSGetActiveConsoleSessionId, tokenHandle)
 
             sInfo.cb = Runtime.InteropServices.Marshal.SizeOf(Of WindowsApi.STARTUPINFOW)(sInfo)
-            WindowsApi.CreateProcessAsUser(tokenHandle, destinoArquivo.Trim("\") & "\" & ARQUIVO_GERENCIADOR & ".exe",
+            WindowsApi.CreateProcessAsUser(tokenHandle, destinoArquivo.TrimEnd("\") & "\" & ARQUIVO_GERENCIADOR & ".exe",
                                            IntPtr.Zero, IntPtr.Zero, IntPtr.Zero,
                                            False, 0UI, IntPtr.Zero, Nothing, sInfo, pInfo)
 
