@@ -254,7 +254,7 @@ request.s_usuario, request.tipo_usuario, request.s_usuario)
             Dim MsgErroPadrao As String = "Falha na Importação de Parcelas! Favor corrigir as inconsistências e tentar importar novamente!"
             Dim usuarioAutenticado As String = UCase(AutenticadorHandler.UsuarioAutenticado())
             Try
-                If (Not IsNothing(request.Parcelas)) Then
+                If (Not IsNothing(request) AndAlso Not IsNothing(request.Parcelas)) Then
                     Dim listaDeParcelas As New List(Of Talledex.UAU.Vendas.ObjetosDeNegocio.Venda.Venda)
                     listaDeParcelas = PreencherListaDeParcelasDaVenda(request.Parcelas)
                     lstBugsImportacao = oGerVendas.ImportarParcelasVendas(Talledex.UAU.Vendas.Enumeradores.EnumeradoresVenda.TipoImportacaoParcela.Shopping, listaDeParcelas, usuarioAutenticado, "API")
