@@ -40,11 +40,13 @@ Partial Public Class VendaController
         ' Parallel.ForEach returns only after every plan has been added. The order of the added
         ' plans is not tied to their order in the query result.
         Parallel.ForEach(planosIndexadores, Sub(item)
+                                                SyncLock venda.PlanosIndexadores
                                                 venda.PlanosIndexadores.Add(New PlanoIndexadorDaVenda With {
                                                                                 .Data = item.Data_pidxh,
                                                                                 .Grupo = item.GrupoIdx_pidxh,
                                                                                 .IndiceReajuste = item.IdxReaj_pidxh
                                                                                 })
+                                                End SyncLock
                                             End Sub)
     End Sub
 
@@ -81,7 +83,9 @@ Partial Public Class VendaController
                                            cliente.CpfCnpjDoCliente = pessoa.Cpf_pes
                                        End If
 
+                                       SyncLock venda.Clientes
                                        venda.Clientes.Add(cliente)
+                                       End SyncLock
                                    End Sub)
 
 
@@ -100,6 +104,7 @@ Partial Public Class VendaController
 
 
         Parallel.ForEach(impostos, Sub(imp)
+                                       SyncLock venda.Impostos
                                        venda.Impostos.Add(New ImpostoDaVenda With {
                                                               .Aliquota = imp.PorcImposto_vimph,
                                                               .CAP = imp.CAP_vimph,
@@ -107,6 +112,7 @@ Partial Public Class VendaController
                                                               .HistoricoLancamentoContabil = imp.HistLanc_vimph,
                                                               .ValorBase = imp.ValBase_vimph
                                                            })
+                                       End SyncLock
                                    End Sub)
     End Sub
 
@@ -123,6 +129,7 @@ Partial Public Class VendaController
 
 
         Parallel.ForEach(impostos, Sub(seg)
+                                       SyncLock venda.Seguros
                                        venda.Seguros.Add(New Seguro With {
                                                           .DataDeCadastro = seg.DataCad_vsegh,
                                                           .Cap = seg.Cap_vsegh,
@@ -130,6 +137,7 @@ Partial Public Class VendaController
                                                           .UsuarioDeCadastro = seg.UsrCad_vsegh,
                                                           .ValorSeguro = seg.Valor_vsegh
                                                            })
+                                       End SyncLock
                                    End Sub)
     End Sub
 
@@ -174,7 +182,9 @@ Partial Public Class VendaController
                                              parametroDaVenda.PercentualSegundoJuros = param.PorcSegJuros_vlp
                                          End If
 
+                                         SyncLock venda.Parametros
                                          venda.Parametros.Add(parametroDaVenda)
+                                         End SyncLock
                                      End Sub)
     End Sub
 
@@ -423,7 +433,9 @@ Partial Public Class VendaController
                                                      ' The nested Parallel.ForEach has returned by this
                                                      ' point, so the instalment is added with all of its
                                                      ' tax discounts already attached.
+                                                     SyncLock venda.Parcelas
                                                      venda.Parcelas.Add(parcela)
+                                                     End SyncLock
                                                  End Sub)
 
     End Sub
