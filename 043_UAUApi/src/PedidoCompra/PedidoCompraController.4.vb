@@ -279,7 +279,7 @@ Namespace PedidoCompra
                 info.Pedido.CasaDecPreco_Ped = cnsGerConfig.ConsultarConfigGeraisPorChave("ConfGeral", "WPreUnitCasasDec").GetDataSet.Tables(0).Rows(0)("Valor_cfg")
                 info.Pedido.Anexos_ped = 0
 
-                intLibPed = Int(cnsGerConfig.ConsultaConfigEmpresa(request.codigo_empresa, "WstrConfirmaCot"))
+                intLibPed = Int(Val(cnsGerConfig.ConsultaConfigEmpresa(request.codigo_empresa, "WstrConfirmaCot")))
 
                 ReDim Vet(-1)
                 ReDim VetSI(-1)
