@@ -34,7 +34,7 @@ Namespace Pessoas
                 Return ResponseHandler.ServerError(ex, "")
             Finally
                 Using _logLgpd As New Talledex.UAU.Comp.LogAuditoriaLgpd
-                    If request.codigo_pessoa > 0 Then
+                    If request IsNot Nothing AndAlso request.codigo_pessoa > 0 Then
                         _logLgpd.GravarLog(Talledex.UAU.Comp.LogAuditoriaLgpd.TipoAcao.Inclusao,
                         New Talledex.UAU.Comp.TipoContexto().CadastroPessoaAPI, request.codigo_pessoa)
                     End If
