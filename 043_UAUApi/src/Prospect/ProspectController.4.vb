@@ -311,7 +311,7 @@ Partial Public Class ProspectController
                     Return Me.Ok(Of Integer)(ProspectInfo.Num_ppt)
                 End If
                 Dim mensagem As String = String.Empty
-                mensagem = String.Format("{0} \n Falha na Lista de Dependentes:\n {1}", ProspectInfo.Num_ppt, retornoDependentes)
+                mensagem = String.Format("{0} " & vbCrLf & " Falha na Lista de Dependentes:" & vbCrLf & " {1}", ProspectInfo.Num_ppt, retornoDependentes)
                 Return Me.Ok(Of String)(mensagem)
             End If
             Return BadRequest(request.mensagemRetorno)
