@@ -43,7 +43,7 @@ Partial Public Class MedicaoController
         Try
             Dim med As New Talledex.UAU.Comp.GerMedicao
             Dim ds As New DataSet
-            ds = med.ContaMedicoesPendentes(request.usuario).GetDataSet
+            ds = med.ContaMedicoesPendentes(AutenticadorHandler.UsuarioAutenticado()).GetDataSet
             Return Utilitarios.RetornaDataSetJson(ds)
         Catch ex As Exception
             Return ResponseHandler.ServerError(ex, "")
@@ -69,7 +69,7 @@ Partial Public Class MedicaoController
         Try
             Dim med As New Talledex.UAU.Comp.GerMedicao
             Dim ds As New DataSet
-            ds = med.ConsultarMedicaoPendente(request.usuario, request.empresa, request.obra, request.contrato, request.medicao, request.departamento, request.cargo)
+            ds = med.ConsultarMedicaoPendente(AutenticadorHandler.UsuarioAutenticado(), request.empresa, request.obra, request.contrato, request.medicao, request.departamento, request.cargo)
             Return Utilitarios.RetornaDataSetJson(ds)
         Catch ex As Exception
             Return ResponseHandler.ServerError(ex, "")
@@ -81,7 +81,7 @@ Partial Public Class MedicaoController
         Try
             Dim med As New Talledex.UAU.Comp.GerMedicao
             Dim ds As New DataSet()
-            ds = med.ConsultaMedicoesPendentes(request.usuario, request.limit, request.where_clausule,
+            ds = med.ConsultaMedicoesPendentes(AutenticadorHandler.UsuarioAutenticado(), request.limit, request.where_clausule,
                                                request.empresa, request.obra, request.departamento, request.cargo, "",
                                                EnTipoConsultaAprovacao.PendentesUsuario, 0, 0, 0).GetDataSet
             Return Utilitarios.RetornaDataSetJson(ds)
@@ -140,18 +140,18 @@ Partial Public Class MedicaoController
             Dim ident_med As String
             Dim anexos As New GerAnexo
             Dim obj_desconto As New GerDescontosContrato
-            If Not String.IsNullOrEmpty(request.departamento) AndAlso Not uss.ValidarDepartamentoCargoExisteLotacaoUsuario(request.usuario, request.departamento, request.cargo).Sucesso Then
+            If Not String.IsNullOrEmpty(request.departamento) AndAlso Not uss.ValidarDepartamentoCargoExisteLotacaoUsuario(AutenticadorHandler.UsuarioAutenticado(), request.departamento, request.cargo).Sucesso Then
                 res.Mensagem = "Usuário não pertence ao departamento/cargo informado."
                 Return ResponseHandler.OkResultadoExecusao(res, "")
             End If
             res = obj_desconto.ValidarValorMinimoRetencaoCalcDescMedicao(request.empresa, request.contrato, request.cod_medicao, "$")
             If Not res.Sucesso Then
                 ident_med = "MEDICAO: " & request.empresa & "-" & request.contrato & "-" & request.cod_medicao
-                anexos.InserirComentario(GerAnexo.TipoComentario.AlertaAprovacao, ident_med, res.Mensagem, Now, request.usuario.ToUpper, request.empresa, Nothing, GerAnexo.TipoSelecaoComentario.Sistema, Nothing)
+                anexos.InserirComentario(GerAnexo.TipoComentario.AlertaAprovacao, ident_med, res.Mensagem, Now, AutenticadorHandler.UsuarioAutenticado().ToUpper, request.empresa, Nothing, GerAnexo.TipoSelecaoComentario.Sistema, Nothing)
                 anexos.AtualizarVinculos(TipoAnexo.Comentario, ident_med, request.empresa, True)
             End If
 
-            res = cont_med.AprovaMedicao(request.empresa, request.contrato, request.cod_medicao, request.usuario.ToUpper, request.obra, request.departamento, request.cargo, request.cod_justificativa, request.obs_justificativa, True)
+            res = cont_med.AprovaMedicao(request.empresa, request.contrato, request.cod_medicao, AutenticadorHandler.UsuarioAutenticado().ToUpper, request.obra, request.departamento, request.cargo, request.cod_justificativa, request.obs_justificativa, True)
             If res.Sucesso Then
                 rep_med.LoadByPrimaryKey(request.cod_medicao, request.contrato, request.empresa)
                 If rep_med.Ultima_med = SimNao.Sim And (rep_med.Status_med = StatusMedicao.Aberta Or
@@ -268,12 +268,12 @@ Partial Public Class MedicaoController
 
         Try
             res.Sucesso = True
-            If Not String.IsNullOrEmpty(request.departamento) AndAlso Not uss.ValidarDepartamentoCargoExisteLotacaoUsuario(request.usuario, request.departamento, request.cargo).Sucesso Then
+            If Not String.IsNullOrEmpty(request.departamento) AndAlso Not uss.ValidarDepartamentoCargoExisteLotacaoUsuario(AutenticadorHandler.UsuarioAutenticado(), request.departamento, request.cargo).Sucesso Then
                 res.Sucesso = False
                 res.Mensagem = "Usuário não pertence ao departamento/cargo informado."
                 Return ResponseHandler.OkResultadoExecusao(res)
             End If
-            res = ValidarAprovacaoMedicaoContrato(request.empresa, request.contrato, request.medicao, request.usuario, request.obra, request.departamento, request.cargo, False, True, True)
+            res = ValidarAprovacaoMedicaoContrato(request.empresa, request.contrato, request.medicao, AutenticadorHandler.UsuarioAutenticado(), request.obra, request.departamento, request.cargo, False, True, True)
             If Not res.Sucesso Then
                 Return ResponseHandler.OkResultadoExecusao(res)
             End If
@@ -291,11 +291,11 @@ Partial Public Class MedicaoController
             res = obj_desconto.ValidarValorMinimoRetencaoCalcDescMedicao(request.empresa, request.contrato, request.medicao, "$")
             If Not res.Sucesso Then
                 ident_med = "MEDICAO: " & request.empresa & "-" & request.contrato & "-" & request.medicao
-                anexos.InserirComentario(GerAnexo.TipoComentario.AlertaAprovacao, ident_med, res.Mensagem, Now, request.usuario.ToUpper, request.empresa, Nothing, GerAnexo.TipoSelecaoComentario.Sistema)
+                anexos.InserirComentario(GerAnexo.TipoComentario.AlertaAprovacao, ident_med, res.Mensagem, Now, AutenticadorHandler.UsuarioAutenticado().ToUpper, request.empresa, Nothing, GerAnexo.TipoSelecaoComentario.Sistema)
                 anexos.AtualizarVinculos(TipoAnexo.Comentario, ident_med, request.empresa, True)
             End If
 
-            res = cont_med.AprovaMedicao(request.empresa, request.contrato, request.medicao, request.usuario.ToUpper, request.obra, request.departamento, request.cargo, 0, "", False)
+            res = cont_med.AprovaMedicao(request.empresa, request.contrato, request.medicao, AutenticadorHandler.UsuarioAutenticado().ToUpper, request.obra, request.departamento, request.cargo, 0, "", False)
             If res.Sucesso Then
                 rep_med.LoadByPrimaryKey(request.medicao, request.contrato, request.empresa)
                 If rep_med.Status_med = StatusMedicao.Aberta Or rep_med.Status_med = StatusMedicao.RejStandBy Then
