@@ -74,7 +74,7 @@ Namespace Planejamento
             Dim resultado As New Talledex.UAU.Comp.ResultadoExecucao
 
             Try
-                Return ResponseHandler.OkResultadoExecusao(classeGerAprovacaoPlanejamento.RecusarSolicitacaoPlanejamentoGeral(request.NumSolicitacao, request.Usuario))
+                Return ResponseHandler.OkResultadoExecusao(classeGerAprovacaoPlanejamento.RecusarSolicitacaoPlanejamentoGeral(request.NumSolicitacao, UCase(UsuarioAutenticado())))
             Catch ex As Exception
                 Return ResponseHandler.ServerError(ex)
             End Try
@@ -1128,7 +1128,7 @@ Namespace Planejamento
             Dim resultado As New Talledex.UAU.Comp.ResultadoExecucao
 
             Try
-                Return ResponseHandler.OkResultadoExecusao(classeGerAprovacaoPlanejamento.RecusarSolicitacaoPlanejamentoGeral(request.NumSolicitacao, request.Usuario))
+                Return ResponseHandler.OkResultadoExecusao(classeGerAprovacaoPlanejamento.RecusarSolicitacaoPlanejamentoGeral(request.NumSolicitacao, UCase(UsuarioAutenticado())))
             Catch ex As Exception
                 Return ResponseHandler.ServerError(ex)
             End Try
@@ -1144,7 +1144,7 @@ Namespace Planejamento
             Dim resultado As New Talledex.UAU.Comp.ResultadoExecucao
 
             Try
-                Return ResponseHandler.OkResultadoExecusao(classeGerAprovacaoPlanejamento.RecusarSolicitacaoPlanejamentoGeralEmLote(request.NumSolicitacoes, request.Usuario))
+                Return ResponseHandler.OkResultadoExecusao(classeGerAprovacaoPlanejamento.RecusarSolicitacaoPlanejamentoGeralEmLote(request.NumSolicitacoes, UCase(UsuarioAutenticado())))
             Catch ex As Exception
                 Return ResponseHandler.ServerError(ex)
             End Try
@@ -1172,7 +1172,7 @@ Namespace Planejamento
         <SwaggerResponse(HttpStatusCode.BadRequest, "Não foi possível realizar sua requisição.", GetType(ResponseHandler))>
         <SwaggerResponse(HttpStatusCode.InternalServerError, "Ocorreu um erro ao processar sua requisição.", GetType(ResponseHandler))>
         Function AprovarSolicitacaoPlanejamentoEmLote(request As AprovarSolicitacaoPlanejamentoEmLoteRequest) As IHttpActionResult
-            Dim classeEfetivarSolicitacao As New EfetivarAprovacaoPlanejamento(request.Usuario, "R$")
+            Dim classeEfetivarSolicitacao As New EfetivarAprovacaoPlanejamento(UCase(UsuarioAutenticado()), "R$")
             Dim resultado = New Talledex.UAU.Comp.ResultadoExecucao
 
             Try
@@ -1188,7 +1188,7 @@ Namespace Planejamento
         <SwaggerResponse(HttpStatusCode.BadRequest, "Não foi possível realizar sua requisição.", GetType(ResponseHandler))>
         <SwaggerResponse(HttpStatusCode.InternalServerError, "Ocorreu um erro ao processar sua requisição.", GetType(ResponseHandler))>
         Function AprovarSolicitacaoPlanejamentoServicosEmLote(request As SolicitacaoPlanejamentoServico) As IHttpActionResult
-            Dim classeEfetivarSolicitacao As New EfetivarAprovacaoPlanejamento(request.Usuario, "R$")
+            Dim classeEfetivarSolicitacao As New EfetivarAprovacaoPlanejamento(UCase(UsuarioAutenticado()), "R$")
             Dim resultado = New Talledex.UAU.Comp.ResultadoExecucao
             Dim chave = New StringBuilder
 
@@ -1213,7 +1213,7 @@ Namespace Planejamento
         <SwaggerResponse(HttpStatusCode.BadRequest, "Não foi possível realizar sua requisição.", GetType(ResponseHandler))>
         <SwaggerResponse(HttpStatusCode.InternalServerError, "Ocorreu um erro ao processar sua requisição.", GetType(ResponseHandler))>
         Function AprovarSolicitacaoPlanejamentoInsumosEmLote(request As AprovarSolicitacaoPlanejamentoInsumosEmLoteRequest) As IHttpActionResult
-            Dim classeEfetivarSolicitacao As New EfetivarAprovacaoPlanejamento(request.Usuario, "R$")
+            Dim classeEfetivarSolicitacao As New EfetivarAprovacaoPlanejamento(UCase(UsuarioAutenticado()), "R$")
             Dim resultado = New Talledex.UAU.Comp.ResultadoExecucao
 
             Try
@@ -1773,7 +1773,7 @@ Namespace Planejamento
         <Route("AprovarSolicitacaoPlanejamentoMobile")>
         Function AprovarSolicitacaoPlanejamentoMobile(request As SolicitacaoPlanejamento) As IHttpActionResult
             Try
-                Dim classeEfetivarSolicitacao = New EfetivarAprovacaoPlanejamento(request.Usuario, "R$")
+                Dim classeEfetivarSolicitacao = New EfetivarAprovacaoPlanejamento(UCase(UsuarioAutenticado()), "R$")
                 Dim resultado = New Talledex.UAU.Comp.ResultadoExecucao
 
                 Return ResponseHandler.OkResultadoExecusao(classeEfetivarSolicitacao.AprovarSolicitacao(request.NumSolicitacao, request.Departamento, request.Cargo))
@@ -1784,13 +1784,13 @@ Namespace Planejamento
 
         <Route("AprovarSolicitacaoPlanejamentoEmLoteMobile")>
         Function AprovarSolicitacaoPlanejamentoEmLoteMobile(request As SolicitacaoPlanejamento) As IHttpActionResult
-            Dim classeEfetivarSolicitacao As New EfetivarAprovacaoPlanejamento(request.Usuario, "R$")
+            Dim classeEfetivarSolicitacao As New EfetivarAprovacaoPlanejamento(UCase(UsuarioAutenticado()), "R$")
             Dim resultado = New Talledex.UAU.Comp.ResultadoExecucao
             Try
 
                 resultado = classeEfetivarSolicitacao.AprovarSolicitacaoEmLote(request.NumSolicitacoes, request.Departamento, request.Cargo, Nothing)
                 Dim classeGerLogUsoSistema As New GerLogUsoSistema
-                classeGerLogUsoSistema.InserirLogUsoMobile(request.Usuario, "AprovarSolicitacaoPlanejamentoEmLoteMobile", "Aprovar solicitação de planejamento")
+                classeGerLogUsoSistema.InserirLogUsoMobile(UCase(UsuarioAutenticado()), "AprovarSolicitacaoPlanejamentoEmLoteMobile", "Aprovar solicitação de planejamento")
                 Return Me.Ok(resultado)
             Catch ex As Exception
                 Return ResponseHandler.ServerError(ex)
@@ -1800,7 +1800,7 @@ Namespace Planejamento
         <Route("AprovarSolicitacaoPlanejamentoServicosEmLoteMobile")>
         Function AprovarSolicitacaoPlanejamentoServicosEmLoteMobile(request As SolicitacaoPlanejamentoServico) As IHttpActionResult
             Try
-                Dim classeEfetivarSolicitacao = New EfetivarAprovacaoPlanejamento(request.Usuario, "R$")
+                Dim classeEfetivarSolicitacao = New EfetivarAprovacaoPlanejamento(UCase(UsuarioAutenticado()), "R$")
                 Dim resultado = New Talledex.UAU.Comp.ResultadoExecucao
                 Dim chave = New StringBuilder
 
@@ -1820,7 +1820,7 @@ Namespace Planejamento
                 resultadoAPI.mensagem = resultado.Mensagem
 
                 Dim classeGerLogUsoSistema As New GerLogUsoSistema
-                classeGerLogUsoSistema.InserirLogUsoMobile(request.Usuario, "AprovarSolicitacaoPlanejamentoServicosEmLoteMobile", "Aprovar solicitação de planejamento - serviços")
+                classeGerLogUsoSistema.InserirLogUsoMobile(UCase(UsuarioAutenticado()), "AprovarSolicitacaoPlanejamentoServicosEmLoteMobile", "Aprovar solicitação de planejamento - serviços")
                 Return Me.Ok(resultadoAPI)
             Catch ex As Exception
                 Return ResponseHandler.ServerError(ex)
@@ -1830,14 +1830,14 @@ Namespace Planejamento
         <Route("AprovarSolicitacaoPlanejamentoInsumosEmLoteMobile")>
         Function AprovarSolicitacaoPlanejamentoInsumosEmLoteMobile(request As SolicitacaoPlanejamento) As IHttpActionResult
             Try
-                Dim classeEfetivarSolicitacao = New EfetivarAprovacaoPlanejamento(request.Usuario, "R$")
+                Dim classeEfetivarSolicitacao = New EfetivarAprovacaoPlanejamento(UCase(UsuarioAutenticado()), "R$")
                 Dim resultado = New Talledex.UAU.Comp.ResultadoExecucao
                 resultado = classeEfetivarSolicitacao.AprovarSolicitacaoInsumosEmLote(request.IdsItensSolicitacao, request.Departamento, request.Cargo)
                 Dim resultadoAPI = New ResultadoExecucaoResponse
                 resultadoAPI.sucesso = resultado.Sucesso
                 resultadoAPI.mensagem = resultado.Mensagem
                 Dim classeGerLogUsoSistema As New GerLogUsoSistema
-                classeGerLogUsoSistema.InserirLogUsoMobile(request.Usuario, "AprovarSolicitacaoPlanejamentoInsumosEmLoteMobile", "Aprovar solicitação de planejamento - insumos")
+                classeGerLogUsoSistema.InserirLogUsoMobile(UCase(UsuarioAutenticado()), "AprovarSolicitacaoPlanejamentoInsumosEmLoteMobile", "Aprovar solicitação de planejamento - insumos")
                 Return Me.Ok(resultadoAPI)
             Catch ex As Exception
                 Return ResponseHandler.ServerError(ex)
@@ -1850,7 +1850,7 @@ Namespace Planejamento
                 Dim classeGerAprovacaoPlanejamento As New GerAprovacaoPlanejamento
                 Dim resultado = New Talledex.UAU.Comp.ResultadoExecucao
 
-                Return ResponseHandler.OkResultadoExecusao(classeGerAprovacaoPlanejamento.RecusarSolicitacaoPlanejamentoGeral(request.NumSolicitacao, request.Usuario))
+                Return ResponseHandler.OkResultadoExecusao(classeGerAprovacaoPlanejamento.RecusarSolicitacaoPlanejamentoGeral(request.NumSolicitacao, UCase(UsuarioAutenticado())))
             Catch ex As Exception
                 Return ResponseHandler.ServerError(ex)
             End Try
@@ -1862,9 +1862,9 @@ Namespace Planejamento
                 Dim classeGerAprovacaoPlanejamento As New GerAprovacaoPlanejamento
                 Dim resultado = New Talledex.UAU.Comp.ResultadoExecucao
 
-                resultado = classeGerAprovacaoPlanejamento.RecusarSolicitacaoPlanejamentoGeralEmLote(request.NumSolicitacoes, request.Usuario)
+                resultado = classeGerAprovacaoPlanejamento.RecusarSolicitacaoPlanejamentoGeralEmLote(request.NumSolicitacoes, UCase(UsuarioAutenticado()))
                 Dim classeGerLogUsoSistema As New GerLogUsoSistema
-                classeGerLogUsoSistema.InserirLogUsoMobile(request.Usuario, "RecusarSolicitacaoPlanejamentoEmLoteMobile", "Recusar solicitação de planejamento")
+                classeGerLogUsoSistema.InserirLogUsoMobile(UCase(UsuarioAutenticado()), "RecusarSolicitacaoPlanejamentoEmLoteMobile", "Recusar solicitação de planejamento")
                 Return Me.Ok(resultado)
             Catch ex As Exception
                 Return ResponseHandler.ServerError(ex)
