@@ -122,6 +122,8 @@ Public Class LoggingHandler
 
             If listCache Is Nothing Then
                 listCache = New List(Of Object)
+            Else
+                listCache = New List(Of Object)(listCache)
             End If
 
             listCache.Add(valorByte)
