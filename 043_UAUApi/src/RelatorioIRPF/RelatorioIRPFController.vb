@@ -437,11 +437,13 @@ Namespace RelatorioIRPF
         <SwaggerResponse(HttpStatusCode.BadRequest, Description:="Não foi possível realizar sua requisição.", Type:=GetType(ResponseHandler))>
         <SwaggerResponse(HttpStatusCode.InternalServerError, Description:="Ocorreu um erro ao processar sua requisição.", Type:=GetType(ResponseHandler))>
         Function GerarPDFRelIRPFV2(request As Models.RelatorioIRPF.GerarPDFRelIRPFRequest) As IHttpActionResult
+            Dim oRptRelIPRF As rptRelatorioIRPF = Nothing
+            Dim oMS As IO.MemoryStream = Nothing
             Try
                 Dim dsDadosDemonstrativoValoresPagosIPRF As DataSet = New DataSet
-                Dim oRptRelIPRF As New rptRelatorioIRPF
+                oRptRelIPRF = New rptRelatorioIRPF
                 Dim oPDF As New GrapeCity.ActiveReports.Export.Pdf.Section.PdfExport
-                Dim oMS As New IO.MemoryStream
+                oMS = New IO.MemoryStream
                 Dim strPDFBase64 As String = ""
                 Dim tiposParcelas As String = RetornarTiposParcelasEscolhidos()
                 Dim dataVisao As String = "31/12/" & request.ano_base
@@ -472,6 +474,9 @@ Namespace RelatorioIRPF
                 Return Me.Ok(strPDFBase64)
             Catch ex As Exception
                 Return ResponseHandler.ServerError(ex, "")
+            Finally
+                If oRptRelIPRF IsNot Nothing Then oRptRelIPRF.Dispose()
+                If oMS IsNot Nothing Then oMS.Dispose()
             End Try
         End Function
 
