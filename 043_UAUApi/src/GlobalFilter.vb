@@ -12,7 +12,6 @@ Imports Dradevio.Utils.Classes
 
 Public Class GlobalFilter
     Inherits ActionFilterAttribute
-    Dim log As LoggingHandler
 
     Public Overrides Sub OnActionExecuting(ByVal actionContext As HttpActionContext)
         Dim log As LoggingHandler
