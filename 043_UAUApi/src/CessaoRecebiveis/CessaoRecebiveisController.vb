@@ -211,16 +211,11 @@ Namespace CessaoRecebiveis
                     ' permissions were checked before the insert; a failed sale still leaves the
                     ' contract saved, and the caller only sees the sale message.
                     If request.GerarVendaDoContrato Then
-                        validaPermissao = gerPermissoes.UsuarioPossuiPermissao(usuarioLog, "VEVENDACARTEIRA", EnumPermissaoUAU.ManutencaoVendaCarteiraGerarVenda)
-                        If Not validaPermissao.TemPermissao Then
-                            Return ResponseHandler.NaoAutorizado(validaPermissao.MensValidacao)
-                        Else
-                            ' The response is 200 whether or not the sale was generated.
-                            ' resultadoVenda.Sucesso is not checked, and its message, success or
-                            ' failure, is appended to the text.
-                            Dim resultadoVenda As Comp.ResultadoExecucao = ProcessarGeracaoVenda(genCod, request.Empresa, request.ObraVenda, request.ModeloVendas, request.ProdutoVenda, infoVendaCarteira.CompradorCarteira_vc, request.ValorTotalVenda, request.DataVenda)
-                            Return Ok($"Contrato de cessão de recebíveis de número {genCod} criado." & vbNewLine & h_mensagem & vbNewLine & resultadoVenda.Mensagem)
-                        End If
+                        ' The response is 200 whether or not the sale was generated.
+                        ' resultadoVenda.Sucesso is not checked, and its message, success or
+                        ' failure, is appended to the text.
+                        Dim resultadoVenda As Comp.ResultadoExecucao = ProcessarGeracaoVenda(genCod, request.Empresa, request.ObraVenda, request.ModeloVendas, request.ProdutoVenda, infoVendaCarteira.CompradorCarteira_vc, request.ValorTotalVenda, request.DataVenda)
+                        Return Ok($"Contrato de cessão de recebíveis de número {genCod} criado." & vbNewLine & h_mensagem & vbNewLine & resultadoVenda.Mensagem)
                     Else
                         Return Ok($"Contrato de cessão de recebíveis de número {genCod} criado." & vbNewLine & h_mensagem)
                     End If
