@@ -433,8 +433,6 @@ Namespace PedidoCompra
                         VetAux(intCont, 0) = dblSaldoQtdePend.ToString
                         VetAux(intCont, 1) = rstSIp.Fields("PlMes_si").Value
                         intCont += 1
-                    ElseIf dblSaldoQtdePend <= 0 Then
-                        VetAux = AumentaVetAux(VetAux, intCont)
                     End If
 
                     If dblSaldoQtdePend <= 0 Then
@@ -455,7 +453,7 @@ Namespace PedidoCompra
         Private Function AumentaVetAux(vetAnt As System.Array, intLinhas As Integer) As System.Array
             Dim vetNovo As System.Array = System.Array.CreateInstance(GetType(String), intLinhas, 2)
             Dim intA As Integer
-            For intA = 0 To Math.Min(vetAnt.GetUpperBound(0), intLinhas - 1)
+            For intA = 0 To vetAnt.GetUpperBound(0)
                 vetNovo.SetValue(vetAnt.GetValue(intA, 0), intA, 0)
                 vetNovo.SetValue(vetAnt.GetValue(intA, 1), intA, 1)
             Next
