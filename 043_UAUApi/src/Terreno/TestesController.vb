@@ -64,8 +64,6 @@ Public Class TestesController
             stream.WriteTo(fs)
             vErro = 11
             stream.Close()
-            fs.Close()
-            fs.Dispose()
             End Using
 
             vErro = 12
