@@ -112,11 +112,8 @@ Public Class RegistroUnistallW3264
             If key32 Is Nothing Then
                 Return New List(Of ObjetosInstall)
             End If
-            Dim lista = (From nome As String In key32.GetSubKeyNames
-                         Select New With {.Nome = nome})
-
-            Dim lista2 As List(Of ObjetosInstall) = (From x In lista
-                                                    Select LerObjeto(key32, x.Nome)).ToList
+            Dim lista2 As List(Of ObjetosInstall) = (From nome As String In key32.GetSubKeyNames
+                                                    Select LerObjeto(key32, nome)).ToList
 
             If lista2 Is Nothing Then Return New List(Of ObjetosInstall)
 
@@ -135,11 +132,8 @@ Public Class RegistroUnistallW3264
             If key64 Is Nothing Then
                 Return New List(Of ObjetosInstall)
             End If
-            Dim lista = (From nome As String In key64.GetSubKeyNames
-                         Select New With {.Nome = nome})
-
-            Dim lista2 As List(Of ObjetosInstall) = (From x In lista
-                                                    Select LerObjeto(key64, x.Nome)).ToList
+            Dim lista2 As List(Of ObjetosInstall) = (From nome As String In key64.GetSubKeyNames
+                                                    Select LerObjeto(key64, nome)).ToList
 
             If lista2 Is Nothing Then Return New List(Of ObjetosInstall)
 
