@@ -478,29 +478,15 @@ Namespace Venda
                             ' Plans in the same Grupo keep no fixed order.
                             .PlanosIndexadores.AddRange((From Ats In tPlanoIndexador.Lista Order By Ats.Grupo).ToList())
 
-                            Dim tComentarios = New With {
-                                .Lista = New Collections.Concurrent.ConcurrentBag(Of KeyValuePair(Of Long, UAUApi.Models.Venda.ComentarioDaVenda))
-                            }
-
-                            ' The comments use the same parallel pattern. Each one is stored with
-                            ' its source index so the list can be put back in source order.
-                            Parallel.ForEach(novaVenda.Comentarios,
-                                Sub(coment, estado, indice)
-                                    With coment
-                                        tComentarios.Lista.Add(New KeyValuePair(Of Long, UAUApi.Models.Venda.ComentarioDaVenda)(indice, New UAUApi.Models.Venda.ComentarioDaVenda() With {
-                                                                .Comentario = .Comentario,
-                                                                .DataDeCadastro = .DataDeCadastro,
-                                                                .Usuario = .Usuario,
-                                                                .Venda = .Venda
-                                        })
-                                    )
-                                    End With
-                                End Sub
-                                )
-                            .Comentarios = New List(Of UAUApi.Models.Venda.ComentarioDaVenda)
-                            ' Comments are sorted by their source index, so the response keeps
-                            ' the source order on every call.
-                            .Comentarios.AddRange((From Ats In tComentarios.Lista Order By Ats.Key Select Ats.Value).ToList())
+                            ' The comments are mapped in a plain sequential Select, so the response
+                            ' keeps the source order on every call.
+                            .Comentarios = novaVenda.Comentarios.Select(
+                                Function(coment) New UAUApi.Models.Venda.ComentarioDaVenda() With {
+                                                                .Comentario = coment.Comentario,
+                                                                .DataDeCadastro = coment.DataDeCadastro,
+                                                                .Usuario = coment.Usuario,
+                                                                .Venda = coment.Venda
+                                        }).ToList()
 
                             ' A missing real-estate financing record becomes an empty
                             ' VendasFinancImob, so DataAssinatura holds its default.
