@@ -239,7 +239,7 @@ Namespace Venda
                     ' The preferred payment method comes from the per-type lookup built above,
                     ' keyed by the installment's type; a type without an entry keeps the Parcela's default.
                     Dim meioDoTipo As Tuple(Of String, Integer) = listaDescricoesMeioRecebimento.FirstOrDefault(Function(p) p.Item1 = parcela.TipoParcela)
-                    If meioDoTipo IsNot Nothing Then : parcela.MeioRecebimentoPreferencial = meioDoTipo.Item2 : End If
+                    If meioDoTipo IsNot Nothing Then parcela.MeioRecebimentoPreferencial = meioDoTipo.Item2
                     parcela.ClienteCobrancaNum = codigoClienteCobranca
                     venda.Parcelas.Add(parcela)
                 Next
