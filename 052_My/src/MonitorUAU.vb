@@ -13,6 +13,8 @@ Public Class MonitorUAU
     'Required by the Component Designer
     Private components As System.ComponentModel.IContainer
 
+    Private hostServico As ServiceHost
+
     Public Sub New()
         InitializeComponent()
     End Sub
@@ -46,7 +48,7 @@ Public Class MonitorUAU
 
 
     Protected Overrides Sub OnStart(args As String())
-        Dim hostServico As New ServiceHost( _
+        hostServico = New ServiceHost( _
     GetType(AtualizadorGerModulosSvc), New Uri() {New Uri("net.tcp://localhost:8736/MonitorUAUsvc")})
         ' Add a service endpoint 
         hostServico.AddServiceEndpoint(GetType(IAtualizadorGerModulosSvc), New NetTcpBinding(SecurityMode.None), "AtualizadorGerModulosSvc")
@@ -58,5 +60,13 @@ Public Class MonitorUAU
     End Sub
 
     Protected Overrides Sub OnStop()
+        If hostServico IsNot Nothing Then
+            If hostServico.State = CommunicationState.Faulted Then
+                hostServico.Abort()
+            Else
+                hostServico.Close()
+            End If
+            hostServico = Nothing
+        End If
     End Sub
 End Class
