@@ -117,7 +117,9 @@ Namespace UAUApi.Models
                     End Try
                 End Try
             Else
-                Return value
+                ' A column of an IConvertible type (numbers, text, dates) converts the token itself;
+                ' Object, Guid, TimeSpan, DateTimeOffset and Byte() columns get the token's value.
+                Return If(TypeOf value Is JToken AndAlso Not GetType(IConvertible).IsAssignableFrom(tipo), CType(value, JToken).ToObject(tipo), value)
             End If
         End Function
 
@@ -216,9 +218,9 @@ Namespace UAUApi.Models
                 Dim jsonArray As JArray = JArray.Load(reader)
                 Dim resultSet As New DataSet()
                 For Each tableObject As JObject In jsonArray
-                    ' The property path looks like "[0].Orders". IndexOf(".") is 3, so the name
-                    ' read back is "Orders".
-                    Dim resultTable As New DataTable(tableObject.First.Path.Substring(tableObject.First.Path.IndexOf(".") + 1))
+                    ' The single property's name is the table name, read back exactly as
+                    ' written.
+                    Dim resultTable As New DataTable(CType(tableObject.First, JProperty).Name)
                     ' The property's value is the table's array: header first, then rows, the same
                     ' layout the single-table converter uses.
                     Dim rows As JArray = JArray.FromObject(tableObject.First.First)
