@@ -24,7 +24,7 @@ Public Class ConsultarListaPrecoReferenciaRequestValidation
 
             RuleFor(Function(c) c.FornecedorCNPJ).
             NotEmpty().
-            GreaterThan(0).
+            Matches("^[0-9]*[1-9][0-9]*$").
             WithMessage("O CNPJ do fornecedor deve ser numérico e maior que zero.")
 
         End Sub)
