@@ -34,27 +34,26 @@ Namespace UAUApi.Models.PedidoCompra
     End Class
 
     ''' <summary>
-    ''' Item validator. Each string property gets a "required" rule when it is Nothing and a length
-    ''' rule when it is not, so at most one of those two messages appears per property.
+    ''' Item validator. Each string property gets a "required" rule when it is Nothing or empty and a
+    ''' length rule when it is not Nothing, so at most one of those two messages appears per property.
     ''' </summary>
     Public Class DadosItemPedidoCompraContratoMaterialValidation : Inherits AbstractValidator(Of DadosItemPedidoCompraContratoMaterial)
         Public Sub New()
             'código insumo
-            [When](Function(c) IsNothing(c.codigoInsumo),
+            [When](Function(c) String.IsNullOrEmpty(c.codigoInsumo),
                  Sub()
-                     ' Only Nothing triggers this message. An empty string skips this block and
-                     ' then passes the length check.
+                     ' Nothing or an empty string triggers this message.
                      RuleFor(Function(c) c.codigoInsumo).NotEmpty _
                          .WithMessage(DadosItemPedidoCompraContratoMaterial.edMSG_CODIGO_INSUMO_OBRIGATORIO)
                  End Sub)
             'CAP
-            [When](Function(c) IsNothing(c.CAP),
+            [When](Function(c) String.IsNullOrEmpty(c.CAP),
                  Sub()
                      RuleFor(Function(c) c.CAP).NotEmpty _
                          .WithMessage(DadosItemPedidoCompraContratoMaterial.edMSG_CODIGO_CAP_OBRIGATORIO)
                  End Sub)
             'unidade
-            [When](Function(c) IsNothing(c.unidade),
+            [When](Function(c) String.IsNullOrEmpty(c.unidade),
                  Sub()
                      RuleFor(Function(c) c.unidade).NotEmpty _
                          .WithMessage(DadosItemPedidoCompraContratoMaterial.edMSG_UNIDADE_OBRIGATORIO)
