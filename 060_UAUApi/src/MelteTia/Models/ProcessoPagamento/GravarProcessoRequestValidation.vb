@@ -144,10 +144,10 @@ Namespace UAUApi.Models.ProcessoPagamento
                 End Sub)
 
             'Validando objeto de parcelas do processo
-            RuleFor(Function(x) x.Parcelas).Cascade(CascadeMode.StopOnFirstFailure).NotEmpty.WithMessage("O objeto de parcelas do processo de pagamento é obrigatório.").When(Function(z) Not IsNothing(z.Itens)).SetCollectionValidator(New ProcessoParcelaRequestValidation)
+            RuleFor(Function(x) x.Parcelas).Cascade(CascadeMode.StopOnFirstFailure).NotEmpty.WithMessage("O objeto de parcelas do processo de pagamento é obrigatório.").SetCollectionValidator(New ProcessoParcelaRequestValidation)
 
             'Validando objeto de itens do processo
-            RuleFor(Function(x) x.Itens).Cascade(CascadeMode.StopOnFirstFailure).NotEmpty.WithMessage("O objeto de itens do processo de pagamento é obrigatório.").When(Function(z) Not IsNothing(z.Itens)).SetCollectionValidator(New ProcessoItensRequestValidation)
+            RuleFor(Function(x) x.Itens).Cascade(CascadeMode.StopOnFirstFailure).NotEmpty.WithMessage("O objeto de itens do processo de pagamento é obrigatório.").SetCollectionValidator(New ProcessoItensRequestValidation)
 
         End Sub
 
