@@ -12,7 +12,7 @@ Namespace UAUApi.Models.ProcessoPagamento
         Public Sub New()
 
             RuleFor(Function(x) x.NumeroItemContrato).NotNull.WithMessage("O número do item do contrato não pode estar vazio.").
-                InclusiveBetween(1, Int32.MaxValue).WithMessage("O número do item do contrato deve estar no intervalo entre 1 e " & Short.MaxValue)
+                InclusiveBetween(1, CInt(Short.MaxValue)).WithMessage("O número do item do contrato deve estar no intervalo entre 1 e " & Short.MaxValue)
             RuleFor(Function(x) x.ItemMedicao).NotNull.WithMessage("O campo Item da medição não pode estar vazio.").
                 NotEmpty.WithMessage("O campo Item não pode estar em branco.").
                 MaximumLength(10).WithMessage("O campo item da medição deve possuir no máximo 10 caracteres.")
