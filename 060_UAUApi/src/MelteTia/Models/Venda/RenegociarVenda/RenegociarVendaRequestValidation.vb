@@ -124,8 +124,8 @@ Public Class RenegociarVendaRequestValidation
 
         Try
 
-            ' Zero or one installment cannot hold a duplicate.
-            If parcelas.Count <= 1 Then
+            ' A missing list, or zero or one installment, cannot hold a duplicate.
+            If parcelas Is Nothing OrElse parcelas.Count <= 1 Then
                 Return True
             End If
 
