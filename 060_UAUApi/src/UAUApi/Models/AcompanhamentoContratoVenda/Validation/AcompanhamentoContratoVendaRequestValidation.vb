@@ -31,7 +31,7 @@ Namespace UAUApi.Models.AcompanhamentoContratoVenda.Validation
             RuleForEach(Function(c) c.ListaDeProdutos).SetValidator(New ProdutoAcompanhamentoRequestValidation())
 
             'valida se existem itens sendo enviados
-            RuleFor(Function(c) c.ListaDeProdutos.Count).GreaterThan(0).WithMessage("Não existem produtos a serem gravados para esse contrato.")
+            RuleFor(Function(c) c.ListaDeProdutos).Must(Function(lista) lista IsNot Nothing AndAlso lista.Count > 0).WithMessage("Não existem produtos a serem gravados para esse contrato.")
 
             'valida para ver se não tem produtos duplicados
             RuleFor(Function(c) c.ListaDeProdutos).Must(Function(lista) Not ContemProdutosDuplicados(lista)).WithMessage("A lista de produtos não pode conter produtos duplicados.")
