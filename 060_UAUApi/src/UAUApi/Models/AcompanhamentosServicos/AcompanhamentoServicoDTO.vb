@@ -120,7 +120,7 @@ Namespace UAUApi.Models.AcompanhamentosServicos
         Public Sub New()
             [When](Function(c) Not IsNothing(c.obra), Sub()
                                                         RuleFor(Function(c) c.obra) _
-                                                            .MaximumLength(8) _
+                                                            .MaximumLength(5) _
                                                             .WithMessage("O código da obra deve ter no máximo 5 caracteres.")
                                                     End Sub)
 
