@@ -11,10 +11,10 @@ Public Class AutenticarUsuarioMobileRequest
 End Class
 
 ''' <summary>
-''' This class also runs the rules in LoginParametrosRequestValidation, on top of its data
+''' This class also runs the rules in LoginPocketParametrosRequestValidation, on top of its data
 ''' annotations.
 ''' </summary>
-<FluentValidation.Attributes.Validator(GetType(LoginParametrosRequestValidation))>
+<FluentValidation.Attributes.Validator(GetType(LoginPocketParametrosRequestValidation))>
 Public Class AutenticarUsuarioPocketRequest
     <DataType(DataType.Text)>
     <Required(ErrorMessage:="O {0} é obrigatória", AllowEmptyStrings:=False)>
@@ -80,5 +80,13 @@ Public Class LoginParametrosRequestValidation
         Return False
     End Function
 
+End Class
+
+Friend Class LoginPocketParametrosRequestValidation
+    Inherits AbstractValidator(Of AutenticarUsuarioPocketRequest)
+
+    Public Sub New()
+        RuleFor(Function(x) x.Senha).NotNull.WithMessage("A senha não pode ser vazia.").NotEmpty.WithMessage("A senha do login não pode estar em branco").MinimumLength(3).WithMessage("A Senha deve ter no minímo 3 caracteres")
+    End Sub
 End Class
 End Namespace
