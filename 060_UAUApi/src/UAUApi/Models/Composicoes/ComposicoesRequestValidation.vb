@@ -70,7 +70,7 @@ Public Class ComposicoesRequestValidation
 
         RuleFor(Function(x) x.codigoServicoFiscal) _
             .Cascade(CascadeMode.Stop) _
-            .Must(Function(x) IsNumeric(x) AndAlso CInt(x) > 0) _
+            .Must(Function(x) IsNumeric(x) AndAlso CDbl(x) > 0 AndAlso CDbl(x) <= Integer.MaxValue AndAlso CInt(x) > 0) _
             .Unless(Function(x) IsNothing(x.codigoServicoFiscal) OrElse x.codigoServicoFiscal.Trim() = "") _
             .WithMessage("O código de serviço fiscal deve ser preenchido com um número acima de 0 ou vazio.")
 
