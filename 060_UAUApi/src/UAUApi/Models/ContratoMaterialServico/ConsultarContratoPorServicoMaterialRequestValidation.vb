@@ -27,8 +27,8 @@ Namespace UAUApi.Models.ContratoMaterialServico
                                                                .WithMessage("O código da empresa deve ser numérico e maior que zero.")
                                                        End Sub)
 
-            ' Same null-only pattern: servicoMaterial is reported only when it is absent.
-            [When](Function(c) IsNothing(c.servicoMaterial), Sub()
+            ' servicoMaterial is reported when it is absent, empty or blank.
+            [When](Function(c) String.IsNullOrWhiteSpace(c.servicoMaterial), Sub()
                                                                RuleFor(Function(c) c.servicoMaterial) _
                                                                    .NotEmpty _
                                                                    .WithMessage("O código do item de contrato deve ser informado.")
