@@ -13,29 +13,29 @@ Namespace UAUApi.Models.ContratoMaterialServico
         ''' </summary>
         Public Sub New()
 
-            ' Under this condition NotEmpty can only fail, since the value is Nothing. It exists
+            ' Under this condition NotEmpty can only fail, since the value is zero. It exists
             ' to give the "must be informed" message.
-            [When](Function(c) IsNothing(c.empresa), Sub()
+            [When](Function(c) c.empresa = 0, Sub()
                                                        RuleFor(Function(c) c.empresa) _
                                                            .NotEmpty _
                                                            .WithMessage("O código da empresa deve ser informado.")
                                                    End Sub)
 
-            [When](Function(c) Not IsNothing(c.empresa), Sub()
+            [When](Function(c) c.empresa <> 0, Sub()
                                                            RuleFor(Function(c) c.empresa) _
                                                                .GreaterThan(0) _
                                                                .WithMessage("O código da empresa deve ser numérico e maior que zero.")
                                                        End Sub)
 
-            [When](Function(c) IsNothing(c.contrato), Sub()
+            [When](Function(c) c.contrato = 0, Sub()
                                                         RuleFor(Function(c) c.contrato) _
                                                             .NotEmpty _
                                                             .WithMessage("O código do contrato deve ser informado.")
                                                     End Sub)
 
-            ' Rejects zero and negatives. A contract code of 0 fails with the numeric message, and
+            ' Rejects negatives. A contract code of 0 fails with the "must be informed" message, and
             ' 1 passes.
-            [When](Function(c) Not IsNothing(c.contrato), Sub()
+            [When](Function(c) c.contrato <> 0, Sub()
                                                             RuleFor(Function(c) c.contrato) _
                                                                 .GreaterThan(0) _
                                                                 .WithMessage("O código do contrato deve ser numérico e maior que zero.")
