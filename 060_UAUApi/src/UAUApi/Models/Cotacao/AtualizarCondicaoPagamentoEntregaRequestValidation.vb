@@ -71,7 +71,7 @@ Namespace UAUApi.Models.Cotacao
             ' This Unless tests for a nonzero general number, not a positive one, so a negative
             ' general number also skips this rule. The general number rules report that case
             ' instead.
-            [When](Function(c) IsNothing(c.empresa),
+            [When](Function(c) True,
                 Sub()
                     RuleFor(Function(c) c.empresa).Cascade(CascadeMode.StopOnFirstFailure).
                         NotEmpty().
