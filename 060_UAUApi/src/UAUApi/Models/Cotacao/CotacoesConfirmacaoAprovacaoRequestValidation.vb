@@ -13,7 +13,7 @@ Public Class CotacoesConfirmacaoAprovacaoRequestValidation
     Public Sub New()
         [When](Function(c) IsNothing(c.empresa),
              Sub()
-                RuleFor(Function(c) c.obra).NotEmpty().WithMessage("O código da empresa deve ser informado.")
+                RuleFor(Function(c) c.empresa).NotEmpty().WithMessage("O código da empresa deve ser informado.")
              End Sub)
 
         ' A null site code fails here. An empty string skips this branch and is caught by the
