@@ -13,10 +13,10 @@ Namespace UAUApi.Models.ListaPrecoReferencia
         Inherits AbstractValidator(Of ItemPorFornecedorRequest)
 
         Sub New()
-            [When](Function(c) IsNothing(c.CodigoItem),
+            [When](Function(c) String.IsNullOrWhiteSpace(c.CodigoItem),
             Sub()
                 RuleFor(Function(c) c.CodigoItem).
-                             GreaterThan(0).
+                             NotEmpty().
                              WithMessage("O código do item deve ser informado.")
             End Sub)
 
