@@ -31,11 +31,11 @@ Public Class AprovarMedicaoContratoRequestValidation
                                                       End Sub)
 
         Me.When(Function(c) Not IsNothing(c.contrato), Sub()
-                                                        RuleFor(Function(c) c.contrato).GreaterThan(0).WithMessage("O número do contrato ser numérico e maior que zero.")
+                                                        RuleFor(Function(c) c.contrato).Must(AddressOf NumericoMaiorQueZero).WithMessage("O número do contrato ser numérico e maior que zero.")
                                                     End Sub)
 
         Me.When(Function(c) Not IsNothing(c.medicao), Sub()
-                                                                RuleFor(Function(c) c.medicao).GreaterThan(0).WithMessage("O número da medição deve ser numérico e maior que zero.")
+                                                                RuleFor(Function(c) c.medicao).Must(AddressOf NumericoMaiorQueZero).WithMessage("O número da medição deve ser numérico e maior que zero.")
                                                             End Sub)
 
         ' departamento, cargo and the note are optional, and absent values skip the length check.
@@ -53,6 +53,11 @@ Public Class AprovarMedicaoContratoRequestValidation
                                                               End Sub)
 
     End Sub
+
+    Private Shared Function NumericoMaiorQueZero(valor As String) As Boolean
+        Dim numero As Long
+        Return Long.TryParse(valor, numero) AndAlso numero > 0
+    End Function
 
 End Class
 End Namespace
