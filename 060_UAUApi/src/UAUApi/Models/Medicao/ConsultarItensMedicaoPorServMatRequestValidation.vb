@@ -14,7 +14,7 @@ Namespace UAUApi.Models.Medicao
                     RuleFor(Function(c) c.empresa).GreaterThan(0).WithMessage("O código da empresa deve ser numérico e maior que zero.")
                 End Sub)
             ' A present servMat is never checked further.
-            [When](Function(c) IsNothing(c.servMat),
+            [When](Function(c) String.IsNullOrEmpty(c.servMat),
                  Sub()
                      RuleFor(Function(c) c.servMat).NotEmpty.WithMessage("O serviço ou material da medição deve ser informado.")
                  End Sub)
