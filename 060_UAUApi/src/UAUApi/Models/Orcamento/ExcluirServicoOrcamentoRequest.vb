@@ -41,7 +41,7 @@ Public Class ExcluirServicoOrcamentoRequestValidation : Inherits AbstractValidat
 
              End Sub)
 
-        [When](Function(c) IsNothing(c.numOrcamento) And IsNothing(c.codExternoIntegracao),
+        [When](Function(c) c.numOrcamento = 0 And IsNothing(c.codExternoIntegracao),
              Sub()
                  RuleFor(Function(c) c.numOrcamento).NotEmpty().WithMessage("O numero do orçamento deve ser informado.")
 
