@@ -15,12 +15,12 @@ Namespace UAUApi.Models.Orcamento
             [When](Function(c) Not IsNothing(c.empresa), Sub()
                                                            RuleFor(Function(c) c.empresa).GreaterThan(0S).WithMessage("O código da empresa é inválido.")
                                                        End Sub)
-            ' The project code is required: a null value fails here, and a supplied one goes to
+            ' The project code is required: a null or empty value fails here, and a supplied one goes to
             ' the length check below, where "ABC123" (6 characters) is rejected.
-            [When](Function(c) IsNothing(c.obra), Sub()
+            [When](Function(c) String.IsNullOrEmpty(c.obra), Sub()
                                                     RuleFor(Function(c) c.obra).NotEmpty().WithMessage("O código da obra deve ser informado.")
                                                 End Sub)
-            [When](Function(c) Not IsNothing(c.obra), Sub()
+            [When](Function(c) Not String.IsNullOrEmpty(c.obra), Sub()
                                                         RuleFor(Function(c) c.obra).MaximumLength(5).WithMessage("O código da obra deve ter no máximo 5 caracteres.")
                                                     End Sub)
             ' A missing budget number is accepted, and a supplied one must be at least 1.
