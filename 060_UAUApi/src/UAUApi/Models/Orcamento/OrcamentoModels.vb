@@ -26,7 +26,7 @@ Namespace UAUApi.Models.Orcamento
             ' rule.
             Me.When(Function(c) IsNothing(c.obra), Function() Me.RuleFor(Function(c) c.obra).NotEmpty.WithMessage("O código da obra deve ser informado."))
             Me.When(Function(c) Not IsNothing(c.obra), Function() Me.RuleFor(Function(c) c.obra).MaximumLength(5).WithMessage("O código da obra deve ter no máximo 5 caracteres."))
-            Me.When(Function(c) IsNothing(c.numOrcamento), Function() Me.RuleFor(Function(c) c.numOrcamento).NotEmpty.WithMessage("O número do orçamento deve ser informado."))
+            Me.When(Function(c) c.numOrcamento = 0, Function() Me.RuleFor(Function(c) c.numOrcamento).NotEmpty.WithMessage("O número do orçamento deve ser informado."))
             Me.When(Function(c) IsNothing(c.item), Function() Me.RuleFor(Function(c) c.item).NotEmpty.WithMessage("O código do item deve ser informado."))
             Me.When(Function(c) IsNothing(c.servico), Function() Me.RuleFor(Function(c) c.servico).NotEmpty.WithMessage("O código do serviço/item deve ser informado."))
 
@@ -51,7 +51,7 @@ Namespace UAUApi.Models.Orcamento
             Me.When(Function(c) Not IsNothing(c.empresa) And IsNothing(c.codExternoIntegracao), Function() Me.RuleFor(Function(c) c.empresa).GreaterThan(0).WithMessage("O código da empresa é inválido."))
             Me.When(Function(c) IsNothing(c.obra) And IsNothing(c.codExternoIntegracao), Function() Me.RuleFor(Function(c) c.obra).NotEmpty.WithMessage("O codigo da obra deve ser informado."))
             Me.When(Function(c) Not IsNothing(c.obra) And IsNothing(c.codExternoIntegracao), Function() Me.RuleFor(Function(c) c.obra).MaximumLength(5).WithMessage("O código da obra deve ter no máximo 5 caracteres."))
-            Me.When(Function(c) IsNothing(c.numOrcamento) And IsNothing(c.codExternoIntegracao), Function() Me.RuleFor(Function(c) c.numOrcamento).NotEmpty.WithMessage("O número do orçamento deve ser informado."))
+            Me.When(Function(c) c.numOrcamento = 0 And IsNothing(c.codExternoIntegracao), Function() Me.RuleFor(Function(c) c.numOrcamento).NotEmpty.WithMessage("O número do orçamento deve ser informado."))
             Me.When(Function(c) IsNothing(c.item) And IsNothing(c.codExternoIntegracao), Function() Me.RuleFor(Function(c) c.item).NotEmpty.WithMessage("O código do item deve ser informado."))
             Me.When(Function(c) IsNothing(c.servico) And IsNothing(c.codExternoIntegracao), Function() Me.RuleFor(Function(c) c.servico).NotEmpty.WithMessage("O código do serviço/item deve ser informado."))
             'Chave por Codigo Externo de Integracao
