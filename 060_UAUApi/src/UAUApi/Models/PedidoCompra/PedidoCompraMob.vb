@@ -189,8 +189,8 @@ Public Class PedidoCompraMob
 
             Case Else
 
-                ' Here mesPl gets no default, so it must convert with CDate. planejado is False
-                ' only when it converts to Date.MinValue.
+                ' Here mesPl gets no default. planejado is False when mesPl is blank or when it
+                ' converts with CDate to Date.MinValue.
                 Return itemsPedidosCompra.Select(Function(i) New DadosItemPedidoCompra With {
                     .codigoInsumo = i.codigoInsumo,
                     .CAP = i.CAP,
@@ -205,7 +205,7 @@ Public Class PedidoCompraMob
                     .especificacao = i.especificacao,
                     .codDepreciacao = i.codDepreciacao,
                     .listaVinculo = i.listaVinculo,
-                    .planejado = IIf(CDate(i.mesPl) = Date.MinValue, False, True)
+                    .planejado = If(String.IsNullOrEmpty(i.mesPl), False, IIf(CDate(i.mesPl) = Date.MinValue, False, True))
                 }).ToList
 
 
