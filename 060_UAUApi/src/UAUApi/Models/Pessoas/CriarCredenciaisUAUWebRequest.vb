@@ -24,6 +24,8 @@ Public Class CriarCredenciaisUAUWebRequestValidation
     Inherits AbstractValidator(Of CriarCredenciaisUAUWebRequest)
     Public Sub New()
 
+        ' A Date is never null, so an omitted birth date arrives as its default value.
+        RuleFor(Function(c) c.DataNascimento).NotEmpty().WithMessage("Data de nascimento é obrigatória.")
         ' Length is inclusive and counts any characters: 9 and 30 pass, 8 and 31 fail.
         RuleFor(Function(c) c.Login).Length(9, 30).WithMessage("Login deve possuir entre 9 e 30 dígitos.")
         ' Exactly six characters. Length does not check that they are digits.
