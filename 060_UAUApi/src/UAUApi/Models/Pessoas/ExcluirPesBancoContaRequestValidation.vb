@@ -2,6 +2,7 @@ Imports FluentValidation
 Imports FluentValidation.Internal
 Imports FluentValidation.Validators
 Imports System.ComponentModel.DataAnnotations
+Imports System.Linq
 
 Namespace UAUApi.Models.Pessoas
 
@@ -33,7 +34,7 @@ Namespace UAUApi.Models.Pessoas
             RuleFor(Function(x) x.conta) _
                 .Cascade(CascadeMode.StopOnFirstFailure) _
                 .NotEmpty().WithMessage("A conta é obrigatória.") _
-                .GreaterThan(0).WithMessage("A conta deve ser numérico e maior que zero.") _
+                .Must(Function(c) c.Replace("-", "").All(Function(ch) Char.IsDigit(ch)) AndAlso c.Replace("-", "").Trim("0"c).Length > 0).WithMessage("A conta deve ser numérico e maior que zero.") _
                 .MaximumLength(15).WithMessage("A conta deve possuir no máximo 15 caracteres e estar no formato Ex. 10200-3.")
 
             RuleFor(Function(x) x.agencia) _
