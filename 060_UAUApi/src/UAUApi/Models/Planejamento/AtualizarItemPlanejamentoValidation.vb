@@ -2,7 +2,7 @@ Imports FluentValidation
 
 Namespace UAUApi.Models.Planejamento
     ''' <summary>
-    ''' Each required text field gets two complementary When blocks: NotEmpty when null,
+    ''' Each required text field gets two complementary When blocks: NotEmpty when null or blank,
     ''' MaximumLength when filled. So each field produces at most one message.
     ''' </summary>
     Public Class AtualizarItemPlanejamentoValidation
@@ -24,9 +24,9 @@ Namespace UAUApi.Models.Planejamento
                 End Sub)
 
             'Validação do campo Obra quando nulo
-            [When](Function(c) IsNothing(c.Obra),
+            [When](Function(c) String.IsNullOrWhiteSpace(c.Obra),
                  Sub()
-                     ' Obra is always Nothing inside this branch, so this rule always fails. Its
+                     ' Obra is always Nothing or blank inside this branch, so this rule always fails. Its
                      ' only effect is to return the required-field message.
                      RuleFor(Function(c) c.Obra) _
                      .NotEmpty() _
@@ -34,10 +34,10 @@ Namespace UAUApi.Models.Planejamento
                  End Sub)
 
             'Validação do campo Obra quando preenchido
-            [When](Function(c) Not IsNothing(c.Obra),
+            [When](Function(c) Not String.IsNullOrWhiteSpace(c.Obra),
                 Sub()
-                    ' An empty or blank string is not Nothing, so it lands in this branch and
-                    ' passes, because the length rule accepts it. The same applies to Produto,
+                    ' An empty or blank string goes to the required branch, so only filled values
+                    ' reach this length rule. The same applies to Produto,
                     ' Contrato, Item and DescricaoItem.
                     RuleFor(Function(c) c.Obra) _
                     .MaximumLength(5) _
@@ -45,7 +45,7 @@ Namespace UAUApi.Models.Planejamento
                 End Sub)
 
             'Validação do campo Produto quando nulo
-            [When](Function(c) IsNothing(c.Produto),
+            [When](Function(c) String.IsNullOrWhiteSpace(c.Produto),
                  Sub()
                      RuleFor(Function(c) c.Produto) _
                      .NotEmpty() _
@@ -53,7 +53,7 @@ Namespace UAUApi.Models.Planejamento
                  End Sub)
 
             'Validação do campo Produto quando preenchido
-            [When](Function(c) Not IsNothing(c.Produto),
+            [When](Function(c) Not String.IsNullOrWhiteSpace(c.Produto),
                 Sub()
                     RuleFor(Function(c) c.Produto) _
                     .MaximumLength(10) _
@@ -61,7 +61,7 @@ Namespace UAUApi.Models.Planejamento
                 End Sub)
 
             'Validação do campo Contrato quando nulo
-            [When](Function(c) IsNothing(c.Contrato),
+            [When](Function(c) String.IsNullOrWhiteSpace(c.Contrato),
                  Sub()
                      RuleFor(Function(c) c.Contrato) _
                      .NotEmpty() _
@@ -69,7 +69,7 @@ Namespace UAUApi.Models.Planejamento
                  End Sub)
 
             'Validação do campo Contrato quando preenchido
-            [When](Function(c) Not IsNothing(c.Contrato),
+            [When](Function(c) Not String.IsNullOrWhiteSpace(c.Contrato),
                 Sub()
                     RuleFor(Function(c) c.Contrato) _
                     .MaximumLength(10) _
@@ -77,7 +77,7 @@ Namespace UAUApi.Models.Planejamento
                 End Sub)
 
             'Validação do campo Item quando nulo
-            [When](Function(c) IsNothing(c.Item),
+            [When](Function(c) String.IsNullOrWhiteSpace(c.Item),
                 Sub()
                     RuleFor(Function(c) c.Item) _
                     .NotEmpty() _
@@ -85,7 +85,7 @@ Namespace UAUApi.Models.Planejamento
                 End Sub)
 
             'Validação do campo Item quando preenchido
-            [When](Function(c) Not IsNothing(c.Item),
+            [When](Function(c) Not String.IsNullOrWhiteSpace(c.Item),
                 Sub()
                     RuleFor(Function(c) c.Item) _
                     .MaximumLength(50) _
@@ -93,7 +93,7 @@ Namespace UAUApi.Models.Planejamento
                 End Sub)
 
             'Validação do campo DescricaoItem quando nulo
-            [When](Function(c) IsNothing(c.DescricaoItem),
+            [When](Function(c) String.IsNullOrWhiteSpace(c.DescricaoItem),
                 Sub()
                     RuleFor(Function(c) c.DescricaoItem) _
                     .NotEmpty() _
@@ -101,7 +101,7 @@ Namespace UAUApi.Models.Planejamento
                 End Sub)
 
             'Validação do campo DescricaoItem quando preenchido
-            [When](Function(c) Not IsNothing(c.DescricaoItem),
+            [When](Function(c) Not String.IsNullOrWhiteSpace(c.DescricaoItem),
                 Sub()
                     RuleFor(Function(c) c.DescricaoItem) _
                     .MaximumLength(255) _
@@ -109,10 +109,10 @@ Namespace UAUApi.Models.Planejamento
                 End Sub)
 
             'Validação do campo Usuario quando nulo
-            [When](Function(c) IsNothing(c.Usuario),
+            [When](Function(c) String.IsNullOrWhiteSpace(c.Usuario),
                 Sub()
-                    ' Usuario has only the null check. An empty string passes, and no length limit
-                    ' applies.
+                    ' Usuario has only the required check, which also covers blank values, and no
+                    ' length limit applies.
                     RuleFor(Function(c) c.Usuario) _
                     .NotEmpty() _
                     .WithMessage("O código do usuário deve ser informado.")
