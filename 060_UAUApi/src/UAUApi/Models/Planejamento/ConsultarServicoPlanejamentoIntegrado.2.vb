@@ -31,7 +31,7 @@ Namespace UAUApi.Models.Planejamento
 
             ' The two When conditions exclude each other, so a request gets either the
             ' missing-code message or the length message, never both.
-            [When](Function(c) IsNothing(c.CodigoExterno),
+            [When](Function(c) String.IsNullOrEmpty(c.CodigoExterno),
                  Sub()
 
                      RuleFor(Function(c) c.CodigoExterno) _
@@ -40,7 +40,7 @@ Namespace UAUApi.Models.Planejamento
 
                  End Sub)
 
-            [When](Function(c) Not IsNothing(c.CodigoExterno),
+            [When](Function(c) Not String.IsNullOrEmpty(c.CodigoExterno),
                  Sub()
 
                      RuleFor(Function(c) c.CodigoExterno) _
