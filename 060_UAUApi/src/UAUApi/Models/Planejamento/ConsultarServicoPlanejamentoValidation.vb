@@ -14,10 +14,10 @@ Public Class ConsultarServicoPlanejamentoValidation
              Sub()
                  RuleFor(Function(c) c.Empresa).GreaterThan(0).WithMessage("O código da empresa é inválido.")
              End Sub)
-        ' Each code gets two complementary conditions: a null value gets only the required
-        ' message, and a non-null value gets only the length check. An empty string is not null,
-        ' so it reaches the length check.
-        [When](Function(c) IsNothing(c.Obra),
+        ' Each code gets two conditions: a null, empty or blank value gets the required
+        ' message, and a non-null value gets the length check. An empty string is not null,
+        ' so it also reaches the length check.
+        [When](Function(c) String.IsNullOrWhiteSpace(c.Obra),
              Sub()
                  RuleFor(Function(c) c.Obra).NotEmpty.WithMessage("O codigo da obra deve ser informado.")
              End Sub)
@@ -25,7 +25,7 @@ Public Class ConsultarServicoPlanejamentoValidation
              Sub()
                  RuleFor(Function(c) c.Obra).MaximumLength(5).WithMessage("O código da obra deve ter no máximo 5 caracteres.")
              End Sub)
-        [When](Function(c) IsNothing(c.Produto),
+        [When](Function(c) String.IsNullOrWhiteSpace(c.Produto),
              Sub()
                  RuleFor(Function(c) c.Produto).NotEmpty.WithMessage("O código do produto deve ser informado.")
              End Sub)
@@ -33,7 +33,7 @@ Public Class ConsultarServicoPlanejamentoValidation
              Sub()
                  RuleFor(Function(c) c.Produto).MaximumLength(10).WithMessage("O código do produto deve ter no máximo 10 caracteres.")
              End Sub)
-        [When](Function(c) IsNothing(c.Contrato),
+        [When](Function(c) String.IsNullOrWhiteSpace(c.Contrato),
              Sub()
                  RuleFor(Function(c) c.Contrato).NotEmpty.WithMessage("O código do contrato deve ser informado.")
              End Sub)
@@ -41,7 +41,7 @@ Public Class ConsultarServicoPlanejamentoValidation
              Sub()
                  RuleFor(Function(c) c.Contrato).MaximumLength(10).WithMessage("O código do contrato deve ter no máximo 10 caracteres.")
              End Sub)
-        [When](Function(c) IsNothing(c.Item),
+        [When](Function(c) String.IsNullOrWhiteSpace(c.Item),
              Sub()
                  RuleFor(Function(c) c.Item).NotEmpty.WithMessage("O código do item deve ser informado.")
              End Sub)
@@ -49,7 +49,7 @@ Public Class ConsultarServicoPlanejamentoValidation
              Sub()
                  RuleFor(Function(c) c.Item).MaximumLength(50).WithMessage("O código do item deve ter no máximo 50 caracteres.")
              End Sub)
-        [When](Function(c) IsNothing(c.Servico),
+        [When](Function(c) String.IsNullOrWhiteSpace(c.Servico),
              Sub()
                  RuleFor(Function(c) c.Servico).NotEmpty.WithMessage("O codigo do serviço deve ser informado.")
              End Sub)
