@@ -37,37 +37,37 @@ Public Class AtualizarServicoPlanejamentoMesValidation
              Sub() RuleFor(Function(c) (c.Empresa)).GreaterThan(CShort(0)).WithMessage("O código da empresa não foi informado ou é inválido."))
 
 
-        ' Each field has two opposite conditions, so exactly one rule runs: NotEmpty when the
-        ' value is Nothing, the length limit otherwise.
-        [When](Function(c) (IsNothing(c.Obra)),
+        ' Each field has two conditions: NotEmpty when the value is Nothing or blank, the length
+        ' limit when it is not Nothing.
+        [When](Function(c) (String.IsNullOrWhiteSpace(c.Obra)),
          Sub() RuleFor(Function(c) (c.Obra)).NotEmpty().WithMessage("O codigo da obra deve ser informado."))
 
         [When](Function(c) (Not IsNothing(c.Obra)),
              Sub() RuleFor(Function(c) (c.Obra)).MaximumLength(5).WithMessage("O código da obra deve ter no máximo 5 caracteres."))
 
 
-        [When](Function(c) (IsNothing(c.Produto)),
+        [When](Function(c) (String.IsNullOrWhiteSpace(c.Produto)),
          Sub() RuleFor(Function(c) (c.Produto)).NotEmpty().WithMessage("O código do produto deve ser informado."))
 
         [When](Function(c) (Not IsNothing(c.Produto)),
              Sub() RuleFor(Function(c) (c.Produto)).MaximumLength(10).WithMessage("O código do produto deve ter no máximo 10 caracteres."))
 
 
-        [When](Function(c) (IsNothing(c.Contrato)),
+        [When](Function(c) (String.IsNullOrWhiteSpace(c.Contrato)),
         Sub() RuleFor(Function(c) (c.Contrato)).NotEmpty().WithMessage("O código do contrato deve ser informado."))
 
         [When](Function(c) (Not IsNothing(c.Contrato)),
              Sub() RuleFor(Function(c) (c.Contrato)).MaximumLength(10).WithMessage("O código do contrato deve ter no máximo 10 caracteres."))
 
 
-        [When](Function(c) (IsNothing(c.Item)),
+        [When](Function(c) (String.IsNullOrWhiteSpace(c.Item)),
         Sub() RuleFor(Function(c) (c.Item)).NotEmpty().WithMessage("O código do item deve ser informado."))
 
         [When](Function(c) (Not IsNothing(c.Item)),
              Sub() RuleFor(Function(c) (c.Item)).MaximumLength(50).WithMessage("O código do item deve ter no máximo 50 caracteres."))
 
 
-        [When](Function(c) (IsNothing(c.Servico)),
+        [When](Function(c) (String.IsNullOrWhiteSpace(c.Servico)),
              Sub() RuleFor(Function(c) (c.Servico)).NotEmpty().WithMessage("O codigo do serviço deve ser informado."))
 
         [When](Function(c) (Not IsNothing(c.Servico)),
