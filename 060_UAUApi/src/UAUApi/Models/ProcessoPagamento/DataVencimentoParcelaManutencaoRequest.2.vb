@@ -13,7 +13,7 @@ Public Class DataVencimentoParcelaManutencaoRequestValidation
     Inherits AbstractValidator(Of DataVencimentoParcelaManutencaoRequest)
 
     Public Sub New()
-        RuleFor(Function(c) c.dataVencimento).Cascade(CascadeMode.StopOnFirstFailure).NotNull.WithMessage("A lista de data de vencimento da parcela não pode conter datas com campo vazio.")
+        RuleFor(Function(c) c.dataVencimento).Cascade(CascadeMode.StopOnFirstFailure).NotEmpty.WithMessage("A lista de data de vencimento da parcela não pode conter datas com campo vazio.")
 
         ' A sequence of 0, the Integer default, fails GreaterThanOrEqualTo(1), so valid sequences
         ' start at 1. StopOnFirstFailure returns at most one message for this field.
