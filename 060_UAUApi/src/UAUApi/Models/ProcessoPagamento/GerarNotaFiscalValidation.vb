@@ -82,16 +82,16 @@ Namespace UAUApi.Models.ProcessoPagamento
                                                                                                                                     ' The comparison reads Date.Today each time the
                                                                                                                                     ' validator runs. The date in the message is fixed
                                                                                                                                     ' when the validator is built, so a reused instance
-                                                                                                                                    ' can show a different day. A value with a time
-                                                                                                                                    ' later than today's midnight also fails.
-                                                                                                                                    Return c.DataEmissao <= Date.Today
+                                                                                                                                    ' can show a different day. A value with any time
+                                                                                                                                    ' on today's date passes.
+                                                                                                                                    Return c.DataEmissao < Date.Today.AddDays(1)
                                                                                                                                 End Function).
                                                                     WithMessage("A data de emissão não pode ser maior que a data de cadastro [" & Now.Date.ToShortDateString & "]. Habilite a opção 'DataDeEmissaoMaiorQueCadastro' ou altere a data de emissão para prosseguir.")
                                                                       End Sub)
             ' Same rule as for the emission date, switched off by its own flag.
             [When](Function(x) x.DataDeEntradaMaiorQueCadastro = False, Sub()
                                                                           RuleFor(Function(c) c).Cascade(CascadeMode.StopOnFirstFailure).Must(Function(c)
-                                                                                                                                    Return c.DataEntrada <= Date.Today
+                                                                                                                                    Return c.DataEntrada < Date.Today.AddDays(1)
                                                                                                                                 End Function).
                                                                     WithMessage("A data de entrada não pode ser maior que a data de cadastro [" & Now.Date.ToShortDateString & "]. Habilite a opção 'DataDeEntradaMaiorQueCadastro' ou altere a data de entrada para prosseguir.")
                                                                       End Sub)
