@@ -23,8 +23,8 @@ Namespace UAUApi.Models.ProcessoPagamento
             ' NotEmpty fails on the numeric default 0, so a zero quantity gets the "em branco"
             ' message rather than the "maior que 0" one.
             RuleFor(Function(x) x.Quantidade).Cascade(CascadeMode.StopOnFirstFailure).NotNull().WithMessage("O campo Quantidade para processo vinculado não pode estar vazio.").NotEmpty().WithMessage("O campo Quantidade para processo vinculado não pode estar em branco.").GreaterThan(0).WithMessage("O campo Quantidade para processo vinculado deve ser maior que 0.")
-            ' NotEmpty runs before GreaterThanOrEqualTo, so 0 fails with the "em branco" message.
-            RuleFor(Function(x) x.Preco).Cascade(CascadeMode.StopOnFirstFailure).NotNull().WithMessage("O campo Preco para processo vinculado não pode estar vazio.").NotEmpty().WithMessage("O campo Preco para processo vinculado não pode estar em branco.").GreaterThanOrEqualTo(0).WithMessage("O campo Preco para processo vinculado deve ser maior ou igual a  0.")
+            ' Unlike Quantidade, 0 is accepted here; only negative values fail.
+            RuleFor(Function(x) x.Preco).Cascade(CascadeMode.StopOnFirstFailure).NotNull().WithMessage("O campo Preco para processo vinculado não pode estar vazio.").GreaterThanOrEqualTo(0).WithMessage("O campo Preco para processo vinculado deve ser maior ou igual a  0.")
 
         End Sub
 
