@@ -36,9 +36,10 @@ Public Class RetornarParcelasDVQRequestValidation
         RuleFor(Function(x) x.inicial).Cascade(CascadeMode.StopOnFirstFailure).MaximumLength(10).WithMessage("Formato de data inválida. Formato correto 2001/12/31.")
         RuleFor(Function(x) x.final).Cascade(CascadeMode.StopOnFirstFailure).MaximumLength(10).WithMessage("Formato de data inválida. Formato correto 2001/12/31.")
 
-        RuleFor(Function(x) Not IsNothing(x.numeroproc)).Cascade(CascadeMode.StopOnFirstFailure).[GreaterThanOrEqualTo](True).WithMessage("O número do processo deve ser numérico e maior que 0.")
+        ' 0, what an omitted filter binds to, means no filter (GerProcessoPagamento.MontaConsultaParcelasDVQ).
+        RuleFor(Function(x) x.numeroproc).Cascade(CascadeMode.StopOnFirstFailure).GreaterThanOrEqualTo(0).WithMessage("O número do processo deve ser numérico e maior que 0.")
 
-        RuleFor(Function(x) Not IsNothing(x.notafiscal)).Cascade(CascadeMode.StopOnFirstFailure).[GreaterThanOrEqualTo](True).WithMessage("O número da nota fiscal deve ser numérico e maior que 0.")
+        RuleFor(Function(x) x.notafiscal).Cascade(CascadeMode.StopOnFirstFailure).GreaterThanOrEqualTo(0).WithMessage("O número da nota fiscal deve ser numérico e maior que 0.")
 
     End Sub
 End Class
