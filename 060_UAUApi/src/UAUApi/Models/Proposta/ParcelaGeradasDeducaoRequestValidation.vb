@@ -25,10 +25,10 @@ Public Class ParcelaGeradasDeducaoRequestValidation
         MyBase.When(Function(c) IsNothing(c.grupoParcela), Sub()
                                                                RuleFor(Of Integer)(Function(c) c.grupoParcela).NotEmpty.WithMessage("O grupo da parcela deve ser informado.")
                                                            End Sub)
-        ' tipoValor has only this presence rule. When it holds a value, no further check is made
-        ' on it.
-        MyBase.When(Function(c) IsNothing(c.tipoValor), Sub()
-                                                               RuleFor(Of Integer)(Function(c) c.tipoValor).NotEmpty.WithMessage("O tipo de valor da parcela deve ser informado (0 - Percentual, 1 - Fixo).")
+        ' tipoValor is an Integer and is never Nothing, so it has only this value rule, which
+        ' accepts only 0 or 1.
+        MyBase.When(Function(c) Not IsNothing(c.tipoValor), Sub()
+                                                               RuleFor(Of Integer)(Function(c) c.tipoValor).InclusiveBetween(0, 1).WithMessage("O tipo de valor da parcela deve ser informado (0 - Percentual, 1 - Fixo).")
                                                                End Sub)
 
         ' Value rules run only when the field is not Nothing. GreaterThan(0) rejects zero and
