@@ -66,9 +66,9 @@ Public Class AlterarResponsavelRequestValidation
             .NotEmpty().WithMessage("O número do prospect não pode estar em branco.") _
             .Must(Function(numerico) Integer.TryParse(numerico.ToString, Nothing)).WithMessage("O número do prospect deve ser numérico.")
 
-        ' These codEmpresa rules run only when the value is set and above zero. Omitting it, or
+        ' These codEmpresa rules run only when the value is set and not zero. Omitting it, or
         ' sending zero, skips them entirely.
-        Me.When(Function(x) IsNothing(x.codEmpresa) = False And x.codEmpresa > 0, Function()
+        Me.When(Function(x) IsNothing(x.codEmpresa) = False And x.codEmpresa <> 0, Function()
                                                                                     Return _
                                               RuleFor(Function(x) x.codEmpresa) _
                                               .GreaterThan(0).WithMessage("O código da empresa deve ser maior que zero.") _
