@@ -5,7 +5,7 @@ Namespace UAUApi.Models.Recebiveis
         Inherits AbstractValidator(Of PadraoDeCobrancaRequest)
 
         Public Sub New()
-            [When](Function(c) IsNothing(c.IdEmpresa), Sub()
+            [When](Function(c) c.IdEmpresa = 0, Sub()
 
                                                          ' NotEmpty treats an Integer's default value, zero,
                                                          ' as empty.
