@@ -31,13 +31,13 @@ Namespace UAUApi.Models.Venda
             End Sub)
 
             ' Dates are only checked for presence; any supplied date is accepted.
-            [When](Function(c) IsNothing(c.dataCalculo),
+            [When](Function(c) IsNothing(c.dataCalculo) OrElse c.dataCalculo.Equals(Date.MinValue),
             Sub()
                 RuleFor(Function(c) c.dataCalculo).NotEmpty().WithMessage("As informações da data de calculo devem ser informadas.")
 
             End Sub)
 
-            [When](Function(c) IsNothing(c.dataCorrecao),
+            [When](Function(c) IsNothing(c.dataCorrecao) OrElse c.dataCorrecao.Equals(Date.MinValue),
             Sub()
                 RuleFor(Function(c) c.dataCorrecao).NotEmpty().WithMessage("As informações da data de correção devem ser informadas.")
 
