@@ -21,9 +21,9 @@ Namespace UAUApi.Models.Venda
                                                            .Must(Function(z) (z.ValorBoleto = 0) OrElse (z.ValorBoleto > 0.01 AndAlso (If(z.reajustar, True, False)))).WithMessage("Só é possível gerar boleto parcial quando a opção de reajustar parcelas está como true.") _
                                                            .Must(Function(z) DateDiff(DateInterval.Day, z.data_calculo.Date, Now.Date) <= 0).WithMessage("Só é possível gerar boleto parcial com data de cálculo maior ou igual à hoje.") _
                                                            .Must(Function(z) (z.ValorBoleto >= 0.01 AndAlso (If(z.agrupar_parcelas, True, False)))) _
-                                                           .When(Function(z) z.ValorBoleto > 0 AndAlso z.parcelas.Count > 1, ApplyConditionTo.CurrentValidator).WithMessage("Não é possível gerar boleto parcial para mais de uma parcela quando a opção de agrupar parcelas não está marcada.") _
+                                                           .When(Function(z) z.ValorBoleto > 0 AndAlso z.parcelas IsNot Nothing AndAlso z.parcelas.Count > 1, ApplyConditionTo.CurrentValidator).WithMessage("Não é possível gerar boleto parcial para mais de uma parcela quando a opção de agrupar parcelas não está marcada.") _
                                                            .Must(Function(z) (z.ValorBoleto >= 0.01 AndAlso (If(z.antecipar, True, False)))) _
-                                                           .When(Function(z) z.ValorBoleto > 0 AndAlso z.parcelas.Count > 1, ApplyConditionTo.CurrentValidator).WithMessage("Não é possível gerar boleto parcial para mais de uma parcela quando a opção de antecipação não está marcada.")
+                                                           .When(Function(z) z.ValorBoleto > 0 AndAlso z.parcelas IsNot Nothing AndAlso z.parcelas.Count > 1, ApplyConditionTo.CurrentValidator).WithMessage("Não é possível gerar boleto parcial para mais de uma parcela quando a opção de antecipação não está marcada.")
                                                        End Sub)
             [When](Function(x) IsNumeric(x.ValorTaxaBoleto), Sub()
                                                                ' Both ends are allowed: 0 and 100 pass, -1 and
