@@ -159,52 +159,52 @@ Namespace UAUApi.Models.Venda.RenegociarVenda
                 .WithMessage("Os valores válidos para o campo Cobrar juros pró-rata 1º mês [CobrarJurosProRataPrimeiroMes_pg] são [1]-Sim [0]-Não.")
 
             RuleFor(Function(c) c) _
-                .Must(Function(p) p.Tipo_pg.Trim <> "1" OrElse IsNothing(p.Valor_pg)) _
+                .Must(Function(x) IsNothing(x.CobrarMulta_pg)) _
                 .When(Function(x) Not lstGenerico01_pg.Contains(x.CobrarMulta_pg)) _
                 .WithMessage("Os valores válidos para o campo cobrar multa [CobrarMulta_pg] são [1]-Sim [0]-Não.")
 
             RuleFor(Function(c) c) _
-                .Must(Function(p) p.Tipo_pg.Trim <> "1" OrElse IsNothing(p.Valor_pg)) _
+                .Must(Function(x) IsNothing(x.CobrarJurosAtr_pg)) _
                 .When(Function(x) Not lstGenerico01_pg.Contains(x.CobrarJurosAtr_pg)) _
                 .WithMessage("Os valores válidos para o campo cobrar juros por atraso [CobrarJurosAtr_pg] são [1]-Sim [0]-Não.")
 
             RuleFor(Function(c) c) _
-                .Must(Function(p) p.Tipo_pg.Trim <> "1" OrElse IsNothing(p.Valor_pg)) _
+                .Must(Function(x) IsNothing(x.CobrarCorrecao_pg)) _
                 .When(Function(x) Not lstGenerico01_pg.Contains(x.CobrarCorrecao_pg)) _
                 .WithMessage("Os valores válidos para o campo cobrar correção [CobrarCorrecao_pg] são [1]-Sim [0]-Não.")
 
             RuleFor(Function(c) c) _
-                .Must(Function(p) p.Tipo_pg.Trim <> "1" OrElse IsNothing(p.Valor_pg)) _
+                .Must(Function(x) IsNothing(x.CobrarTxAdm_pg)) _
                 .When(Function(x) Not lstGenerico01_pg.Contains(x.CobrarTxAdm_pg)) _
                 .WithMessage("Os valores válidos para o campo cobrar taxa de administração [CobrarTxAdm_pg] são [1]-Sim [0]-Não.")
 
             RuleFor(Function(c) c) _
-                .Must(Function(p) p.Tipo_pg.Trim <> "1" OrElse IsNothing(p.Valor_pg)) _
+                .Must(Function(x) IsNothing(x.CobrarImposto_pg)) _
                 .When(Function(x) Not lstGenerico01_pg.Contains(x.CobrarImposto_pg)) _
                 .WithMessage("Os valores válidos para o campo cobrar imposto [CobrarImposto_pg] são [1]-Sim [0]-Não.")
 
             RuleFor(Function(c) c) _
-                .Must(Function(p) p.Tipo_pg.Trim <> "1" OrElse IsNothing(p.Valor_pg)) _
+                .Must(Function(x) IsNothing(x.CobrarCPMF_pg)) _
                 .When(Function(x) Not lstGenerico01_pg.Contains(x.CobrarCPMF_pg)) _
                 .WithMessage("Os valores válidos para o campo cobrar CPMF [CobrarCPMF_pg] são [1]-Sim [0]-Não.")
 
             RuleFor(Function(c) c) _
-                .Must(Function(p) p.Tipo_pg.Trim <> "1" OrElse IsNothing(p.Valor_pg)) _
+                .Must(Function(x) IsNothing(x.OrigemCusta_pg)) _
                 .When(Function(x) Not lstGenerico01_pg.Contains(x.OrigemCusta_pg)) _
                 .WithMessage("Os valores válidos para o campo origem da custa [OrigemCusta_pg] são [0]-Obra [1]-Administração.")
 
             RuleFor(Function(c) c) _
-                .Must(Function(p) p.Tipo_pg.Trim <> "1" OrElse IsNothing(p.Valor_pg)) _
+                .Must(Function(x) IsNothing(x.RepassarLocador_pg)) _
                 .When(Function(x) Not lstGenerico01_pg.Contains(x.RepassarLocador_pg)) _
                 .WithMessage("Os valores válidos para o campo repassar locador [RepassarLocador_pg] são [1]-Sim [0]-Não.")
 
             RuleFor(Function(c) c) _
-                .Must(Function(p) p.Tipo_pg.Trim <> "1" OrElse IsNothing(p.Valor_pg)) _
+                .Must(Function(x) IsNothing(x.NumCtp_pg)) _
                 .When(Function(x) If(Not IsNothing(x.NumCtp_pg), x.NumCtp_pg < 0, True)) _
                  .WithMessage("O campo tipo da custa [NumCtp_pg] (Honorários, IPTU, etc...) deve conter valores maior ou igual a '0' .")
 
             RuleFor(Function(c) c) _
-                .Must(Function(p) p.Tipo_pg.Trim <> "0" OrElse IsNothing(p.Valor_pg)) _
+                .Must(Function(x) IsNothing(x.TipoSeguro_pg)) _
                 .When(Function(x) Not lstGenerico01_pg.Contains(x.TipoSeguro_pg)) _
                 .WithMessage("Os valores válidos para o campo tipo de seguro [TipoSeguro_pg] são [0]-MIP [1]-DFI.")
 
