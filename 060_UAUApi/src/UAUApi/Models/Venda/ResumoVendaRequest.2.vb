@@ -25,12 +25,12 @@ Namespace UAUApi.Models.Venda
                 RuleFor(Function(c) c.numeroVenda).NotEmpty().WithMessage("O numero da venda deve ser informado.")
             End Sub)
 
-            [When](Function(c) IsNothing(c.dataCalculo),
+            [When](Function(c) c.dataCalculo = System.DateTime.MinValue,
             Sub()
                 RuleFor(Function(c) c.dataCalculo).NotEmpty().WithMessage("A data de calculo deve ser informada.")
             End Sub)
 
-            [When](Function(c) IsNothing(c.dataCorrecao),
+            [When](Function(c) c.dataCorrecao = System.DateTime.MinValue,
             Sub()
                 RuleFor(Function(c) c.dataCorrecao).NotEmpty().WithMessage("A data de correção deve ser informada.")
             End Sub)
