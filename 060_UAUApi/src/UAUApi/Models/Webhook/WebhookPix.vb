@@ -35,10 +35,18 @@ Namespace UAUApi.Models.Webhook
 
         Private _endToEndId As String
         ''' <summary>
-        ''' Required rejects Nothing and empty strings here and on txtId; valor, horario and
+        ''' Required rejects Nothing and empty strings here and on txid; valor, horario and
         ''' infoPagador carry no such check.
         ''' </summary>
         <Required(ErrorMessage:="EndToEndId e obrigatório")>
+        Public Property endToEndId As String
+            Get
+                Return _endToEndId
+            End Get
+            Set(value As String)
+                _endToEndId = value
+            End Set
+        End Property
         Public Property entToEndId As String Implements IPixNotificacaoRecebimentoItau.entToEndId
             Get
                 Return _endToEndId
@@ -50,6 +58,14 @@ Namespace UAUApi.Models.Webhook
 
         Private _txid As String
         <Required(ErrorMessage:="TxId e obrigatório")>
+        Public Property txid As String
+            Get
+                Return _txid
+            End Get
+            Set(value As String)
+                _txid = value
+            End Set
+        End Property
         Public Property txtId As String Implements IPixNotificacaoRecebimentoItau.txtId
             Get
                 Return _txid
