@@ -185,7 +185,13 @@ Public Class CmdExecutaSetupUAU
             UAUSetupProcess.StartInfo = UAUSetupStartInfo
             UAUSetupProcess.Start()
             UAUSetupProcess.WaitForExit()
+            Dim codigoSaida As Integer = UAUSetupProcess.ExitCode
             UAUSetupProcess.Close()
+
+            ' 1641 and 3010 are Windows Installer's success codes when a restart was started or is needed.
+            If codigoSaida <> 0 AndAlso codigoSaida <> 1641 AndAlso codigoSaida <> 3010 Then
+                Throw New Exception("O instalador do Setup UAU terminou com o código " & codigoSaida.ToString())
+            End If
 
             OnExecutarAcao("Setup UAU : Finalizado com sucesso!")
         Catch ex As Exception
