@@ -12,41 +12,55 @@ Public Class GerenciarServicosWindows
 
     Public Sub Instalar(ByVal NomeArquivoExe As String) Implements IGerenciarServicosWindows.Instalar
         Dim creator = AppDomain.CreateDomain("InstallerSErvico")
-        Dim Installer As InstallerSErvico = creator.CreateInstanceAndUnwrap(GetType(InstallerSErvico).Assembly.FullName, GetType(InstallerSErvico).FullName)
-        Installer.Instalar(NomeArquivoExe)
-        AppDomain.Unload(creator)
+        Try
+            Dim Installer As InstallerSErvico = creator.CreateInstanceAndUnwrap(GetType(InstallerSErvico).Assembly.FullName, GetType(InstallerSErvico).FullName)
+            Installer.Instalar(NomeArquivoExe)
+        Finally
+            AppDomain.Unload(creator)
+        End Try
     End Sub
 
     Public Sub Desinstalar(ByVal NomeArquivoExe As String) Implements IGerenciarServicosWindows.Desinstalar
         Dim creator = AppDomain.CreateDomain("InstallerSErvico")
-        Dim Installer As InstallerSErvico = creator.CreateInstanceAndUnwrap(GetType(InstallerSErvico).Assembly.FullName, GetType(InstallerSErvico).FullName)
-        Installer.Desinstalar(NomeArquivoExe)
-        AppDomain.Unload(creator)
+        Try
+            Dim Installer As InstallerSErvico = creator.CreateInstanceAndUnwrap(GetType(InstallerSErvico).Assembly.FullName, GetType(InstallerSErvico).FullName)
+            Installer.Desinstalar(NomeArquivoExe)
+        Finally
+            AppDomain.Unload(creator)
+        End Try
     End Sub
 
 
     Public Sub Parar(ByVal NomeServico As String) Implements IGerenciarServicosWindows.Parar
         Dim sc As ServiceController = New ServiceController(NomeServico)
-        sc.Stop()
-        sc.Close()
+        Try
+            sc.Stop()
+        Finally
+            sc.Close()
+        End Try
     End Sub
 
     Public Sub Iniciar(ByVal NomeServico As String) Implements IGerenciarServicosWindows.Iniciar
         Dim sc As ServiceController = New ServiceController(NomeServico)
-        sc.Start()
-        sc.Close()
+        Try
+            sc.Start()
+        Finally
+            sc.Close()
+        End Try
     End Sub
 
     Public Sub GerenciarServicos(ByVal Acao As String, ByVal Servico As String) Implements IGerenciarServicosWindows.GerenciarServicos
         Try
-            Me.GetType.GetMethod(Acao).Invoke(Me, New Object() {Servico})
-        Catch ex As Exception
+            Dim metodo As MethodInfo = Me.GetType.GetMethod(Acao)
+            If metodo Is Nothing Then Throw New MissingMethodException(Me.GetType.FullName, Acao)
+            metodo.Invoke(Me, New Object() {Servico})
+        Catch ex As TargetInvocationException
             Throw ex.InnerException
         End Try
     End Sub
 
     Public Function ExisteSErvicoInstalado(ByVal NomeServico As String) As Boolean Implements IGerenciarServicosWindows.ExisteSErvicoInstalado
-        Return ServiceController.GetServices.Any(Function(s As ServiceController) s.ServiceName.Equals(NomeServico))
+        Return ServiceController.GetServices.Any(Function(s As ServiceController) s.ServiceName.Equals(NomeServico, StringComparison.OrdinalIgnoreCase))
     End Function
 
 
