@@ -1,3 +1,4 @@
+Imports System.Linq
 Imports Microsoft.Win32
 
 ''' <summary>
@@ -12,13 +13,25 @@ Public Class GetDotNetVersion
     ''' <returns></returns>
     Public Shared Function VersaoFrameWorkValida(value As String) As Boolean
         Try
-            ' The "0" prefix keeps CLng from getting an empty string when no version is found,
-            ' which makes that side 0. An equal value counts as valid.
-            Return CLng("0" & GetSoNumeros(GetVersaoFrameWorkValida)) >= CLng("0" & GetSoNumeros(value))
+            ' Versions are compared part by part. A missing part, or a version that is not found,
+            ' counts as 0. An equal value counts as valid.
+            Dim instalada As Long() = PartesVersao(GetVersaoFrameWorkValida())
+            Dim requerida As Long() = PartesVersao(value)
+            For i As Integer = 0 To Math.Max(instalada.Length, requerida.Length) - 1
+                Dim x As Long = If(i < instalada.Length, instalada(i), 0L)
+                Dim y As Long = If(i < requerida.Length, requerida(i), 0L)
+                If x <> y Then Return x > y
+            Next
+            Return True
         Catch ex As Exception
             Throw
         End Try
 
+    End Function
+
+    Private Shared Function PartesVersao(texto As String) As Long()
+        Dim limpo As String = New String(If(texto, "").Where(Function(c) (c >= "0"c AndAlso c <= "9"c) OrElse c = "."c).ToArray())
+        Return limpo.Split(New Char() {"."c}, StringSplitOptions.RemoveEmptyEntries).Select(Function(p) CLng(p)).ToArray()
     End Function
 
     ''' <summary>
@@ -46,6 +59,9 @@ Public Class GetDotNetVersion
     ''' new entries must keep that order. Anything below the lowest threshold returns "".
     ''' </summary>
     Private Shared Function CheckFor45PlusVersion(releaseKey As Integer) As String
+        If releaseKey >= 528040 Then
+            Return "4.8 or later"
+        End If
         If releaseKey >= 461808 Then
             Return "4.7.2 or later"
         End If
