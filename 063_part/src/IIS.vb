@@ -29,18 +29,19 @@ Public Class IIS
         Try
             Dim ret As Boolean = True
 
-            Dim serverManager As ServerManager = New ServerManager()
-            Dim appPool As ApplicationPool = serverManager.ApplicationPools(pool)
+            Using serverManager As ServerManager = New ServerManager()
+                Dim appPool As ApplicationPool = serverManager.ApplicationPools(pool)
 
-            If appPool IsNot Nothing Then
-                If appPool.State <> ObjectState.Started Then
-                    appPool.Start()
+                If appPool IsNot Nothing Then
+                    If appPool.State <> ObjectState.Started Then
+                        appPool.Start()
+                    End If
+                Else
+                    Return False
                 End If
-            Else
-                Return False
-            End If
 
-            Return ret
+                Return ret
+            End Using
 
         Catch ex As Exception
             Return False
@@ -54,18 +55,19 @@ Public Class IIS
         Try
             Dim ret As Boolean = True
 
-            Dim serverManager As ServerManager = New ServerManager()
-            Dim appPool As ApplicationPool = serverManager.ApplicationPools(pool)
+            Using serverManager As ServerManager = New ServerManager()
+                Dim appPool As ApplicationPool = serverManager.ApplicationPools(pool)
 
-            If appPool IsNot Nothing Then
-                If appPool.State <> ObjectState.Stopped Then
-                    appPool.Stop()
+                If appPool IsNot Nothing Then
+                    If appPool.State <> ObjectState.Stopped Then
+                        appPool.Stop()
+                    End If
+                Else
+                    Return False
                 End If
-            Else
-                Return False
-            End If
 
-            Return ret
+                Return ret
+            End Using
 
         Catch ex As Exception
             Return False
@@ -91,23 +93,24 @@ Public Class IIS
         Try
             Dim ret As Boolean = True
 
-            Dim serverManager As New ServerManager()
-            Dim config = serverManager.GetApplicationHostConfiguration()
-            Dim appPoolsSection = config.GetSection("system.applicationHost/applicationPools")
-            Dim appPoolsCollection = appPoolsSection.GetCollection()
+            Using serverManager As New ServerManager()
+                Dim config = serverManager.GetApplicationHostConfiguration()
+                Dim appPoolsSection = config.GetSection("system.applicationHost/applicationPools")
+                Dim appPoolsCollection = appPoolsSection.GetCollection()
 
-            ' Arguments after the tag come in pairs: attribute "name" must equal the pool name.
-            Dim appPool = BuscarElementoPool(appPoolsCollection, "add", "name", pool)
-            If appPool IsNot Nothing Then
-                Dim processModel = appPool.GetChildElement("processModel")
-                processModel("identityType") = ProcessModelIdentityType.LocalSystem
-                ' Nothing is written to applicationHost.config until this commit.
-                serverManager.CommitChanges()
-            Else
-                Return False
-            End If
+                ' Arguments after the tag come in pairs: attribute "name" must equal the pool name.
+                Dim appPool = BuscarElementoPool(appPoolsCollection, "add", "name", pool)
+                If appPool IsNot Nothing Then
+                    Dim processModel = appPool.GetChildElement("processModel")
+                    processModel("identityType") = ProcessModelIdentityType.LocalSystem
+                    ' Nothing is written to applicationHost.config until this commit.
+                    serverManager.CommitChanges()
+                Else
+                    Return False
+                End If
 
-            Return ret
+                Return ret
+            End Using
 
         Catch ex As Exception
             Return False
@@ -120,8 +123,6 @@ Public Class IIS
     Public Function RetornarPoolAppPorDiretorioFisico(ByVal diretorioFisico As String) As String
         Try
             Dim ret As String = String.Empty
-
-            Dim serverManager As ServerManager = New ServerManager()
 
             Dim host As String = String.Empty
             host = Me.ObterHostName()
