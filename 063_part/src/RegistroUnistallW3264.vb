@@ -172,7 +172,7 @@ Public Class RegistroUnistallW3264
             ' of installed programs.
             Dim SubKeys = From subKeyName As String In key32.GetSubKeyNames()
                           Let subkey As RegistryKey = key32.OpenSubKey(subKeyName)
-                          Select New ObjetosInstall() With {.Nome = CStr(subkey.GetValue("DisplayName")), .Versao = CStr(subkey.GetValue("DisplayVersion"))}
+                          Select LerEFecharSubChave(subkey)
             Dim ListaTemp = SubKeys.ToList()
             If ListaTemp Is Nothing Then
                 Return New List(Of ObjetosInstall) From {}
@@ -198,7 +198,7 @@ Public Class RegistroUnistallW3264
             End If
             Dim SubKeys = From subKeyName As String In key64.GetSubKeyNames()
                           Let subkey As RegistryKey = key64.OpenSubKey(subKeyName)
-                          Select New ObjetosInstall() With {.Nome = CStr(subkey.GetValue("DisplayName")), .Versao = CStr(subkey.GetValue("DisplayVersion"))}
+                          Select LerEFecharSubChave(subkey)
             Dim ListaTemp = SubKeys.ToList()
             If ListaTemp Is Nothing Then
                 Return New List(Of ObjetosInstall) From {}
@@ -208,6 +208,12 @@ Public Class RegistroUnistallW3264
         Catch
             Throw
         End Try
+    End Function
+
+    Private Shared Function LerEFecharSubChave(subkey As RegistryKey) As ObjetosInstall
+        Using subkey
+            Return New ObjetosInstall() With {.Nome = CStr(subkey.GetValue("DisplayName")), .Versao = CStr(subkey.GetValue("DisplayVersion"))}
+        End Using
     End Function
 
 End Class
