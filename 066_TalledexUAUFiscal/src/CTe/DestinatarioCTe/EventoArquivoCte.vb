@@ -183,7 +183,7 @@ Namespace CTe.DestinatarioCTe
                         .CpfCnpjSpecified = NFUtilitarios.FormatarValorNFe(CnpjDestinatario, "M"c, .CpfCnpj, Nothing, False, 2, 14, -1, "yyyy-MM-dd")
 
                         ' Tipo de documento Cnpj / cpf
-                        .CpfCnpjElementName = ItemChoiceType.CNPJ
+                        .CpfCnpjElementName = ItemChoiceTypeCTe.CNPJ
 
                         ' Ambiente que deve acontecer o procesamento da manifestação
                         .tpAmbSpecified = NFUtilitarios.FormatarValorNFe(AmbienteUtilizado, "E"c, .tpAmb, GetType(TAmb), False, 2, -1, -1, "yyyy-MM-dd")

@@ -26,7 +26,7 @@ Namespace CTe.Classes.Serializar
 
         Private _CpfCnpjSpecified As Boolean
 
-        Private _CpfCnpjElementName As ItemChoiceType
+        Private _CpfCnpjElementName As ItemChoiceTypeCTe
 
         Private _chCTe As String
 
@@ -142,11 +142,11 @@ Namespace CTe.Classes.Serializar
         ''' it met. Its enum values have to match the names CNPJ and CPF for the choice to resolve.
         ''' </summary>
         <System.Xml.Serialization.XmlIgnoreAttribute()> _
-        Public Property CpfCnpjElementName() As ItemChoiceType
+        Public Property CpfCnpjElementName() As ItemChoiceTypeCTe
             Get
                 Return Me._CpfCnpjElementName
             End Get
-            Set(ByVal value As ItemChoiceType)
+            Set(ByVal value As ItemChoiceTypeCTe)
                 Me._CpfCnpjElementName = value
             End Set
         End Property
@@ -227,7 +227,7 @@ Namespace CTe.Classes.Serializar
             End Set
         End Property
 
-        <System.Xml.Serialization.XmlElementAttribute("detEvento", GetType(TEventoInfEventoDetEvento))>
+        <System.Xml.Serialization.XmlElementAttribute("detEvento", GetType(TEventoInfEventoDetEventoCTe))>
         Public Property detEvento() As TEventoInfEventoDetEventoCTe
             Get
                 Return Me._detEvento
