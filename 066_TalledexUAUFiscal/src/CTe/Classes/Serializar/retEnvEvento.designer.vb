@@ -75,6 +75,10 @@ Namespace CTe.Classes.Serializar
             End Set
         End Property
 
+        Public Function ShouldSerializeRENAVAM2() As Boolean
+            Return False
+        End Function
+
         <System.Xml.Serialization.XmlElementAttribute("RENAVAN", GetType(String))>
         Public Property RENAVAM2() As String
             Get
