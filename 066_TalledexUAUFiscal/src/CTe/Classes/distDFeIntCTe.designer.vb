@@ -186,7 +186,7 @@ Public Class retDistDFeIntCTe
 
     Public Sub New()
         MyBase.New()
-        Me.loteDistDFeIntField = New retDistDFeIntLoteDistDFeIntCTe()
+        Me._loteDistDFeInt = New retDistDFeIntLoteDistDFeIntCTe()
     End Sub
 
     '''<remarks/>
