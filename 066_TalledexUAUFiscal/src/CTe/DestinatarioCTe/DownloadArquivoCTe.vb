@@ -260,7 +260,7 @@ Namespace CTe.DestinatarioCTe
                 Dim outMem As New IO.MemoryStream()
                 ' The source stream is left open. Reads take 4096 bytes at a time into a
                 ' 4097-element buffer, because New Byte(4096) has 4097 elements.
-                Dim gz As New IO.Compression.GZipStream(inMem, IO.Compression.CompressionMode.Decompress, True)
+                Using gz As New IO.Compression.GZipStream(inMem, IO.Compression.CompressionMode.Decompress, True)
 
                 Dim buffer As Byte() = New Byte(4096) {}
                 Dim qtde As Integer
@@ -271,6 +271,7 @@ Namespace CTe.DestinatarioCTe
                     End If
                     outMem.Write(buffer, 0, qtde)
                 End While
+                End Using
                 ' GetBuffer returns the whole internal array, including spare capacity past
                 ' Length, so the text can end in NUL characters.
                 Return System.Text.Encoding.UTF8.GetString(outMem.GetBuffer())
@@ -294,7 +295,7 @@ Namespace CTe.DestinatarioCTe
                     End If
                 End If
                 If MensagensValidacaoSchemasValue <> "" Then
-                    Mensagens.AppendFormat(Me.MensagensValidacaoSchemasValue)
+                    Mensagens.Append(Me.MensagensValidacaoSchemasValue)
                     Mensagens.Append("-"c, 100).Append(vbCrLf)
                 End If
                 If Not RetDistDFeInt Is Nothing Then
