@@ -14,7 +14,7 @@ Namespace CTe
 Public Class DownloadCTe
     Implements IDisposable
 
-    Dim urlBase As String = "http://www.cte.fazenda.gov.br/portal"
+    Dim urlBase As String = "https://www.cte.fazenda.gov.br/portal"
 
     'sem ação
     Dim urlConsulta As String = "/consulta.aspx?tipoConsulta=completa&tipoConteudo=mCK/KoCqru0="
@@ -93,7 +93,7 @@ Public Class DownloadCTe
 
             docHtml.SetHtml(GetPaginaDeConsulta())
 
-            If (ParserHtml.GetPadraoPorAtributo(docHtml, "class", "divMensagemPaginaErro", Nothing).Length > 0 And paginasComErro >= 9) Then
+            If (ParserHtml.GetPadraoPorAtributo(docHtml, "class", "divMensagemPaginaErro", Nothing).Length > 0) Then
                 Throw New Exception("inacessível")
             Else
                 acessoCaptchavalue = True
@@ -234,12 +234,12 @@ Public Class DownloadCTe
 
 
             ' The response is kept even when it is an error page. Only a non-empty response with
-            ' the error panel is reported as pending; any other response sets realizouDownload.
+            ' the error panel is reported as pending; any other non-empty response sets realizouDownload.
             xmlCTevalue = getHtmlCode(request)
             docHtml.SetHtml(xmlCTevalue)
             If (ParserHtml.GetPadraoPorAtributo(docHtml, "id", "ctl00_ContentPlaceHolder1_pnlErro", Nothing).Count > 0) And xmlCTevalue <> "" Then
                 MensagemEventos.onPendenciasExecucao(ParserHtml.GetPadraoPorAtributo(docHtml, "id", "ctl00_ContentPlaceHolder1_pnlErro", Nothing)(0))
-            Else
+            ElseIf xmlCTevalue <> "" Then
                 realizouDownloadValue = True
             End If
 
