@@ -303,18 +303,27 @@ Public Class MDFEletronico
                     If Descarregamento.DocumentosEnt.Count > 0 Then
                         Dim DocEntInfo As Repositorio.ManifestoEletronicoDocVinculadosEntInfo
                         Dim DocEntRepositorio As New Repositorio.ManifestoEletronicoDocVinculadosEnt
+                        Dim DocEntAlterados As New List(Of Repositorio.ManifestoEletronicoDocVinculadosEntInfo)
 
                         For Each doc In Descarregamento.DocumentosEnt
                             ' Same re-pointing as for the linked documents: NumMemd_medve must
-                            ' hold the city number on entry and is replaced by the saved Num_memd.
+                            ' hold the city number on entry and is replaced by the saved Num_memd
+                            ' while saving; the city number is put back afterwards.
                             If doc.NumMemd_medve = numMunicipioDesc Then
                                 DocEntInfo = doc
                                 DocEntInfo.NumMemd_medve = numMemd
                                 DocEntRepositorio.AddNew(DocEntInfo)
+                                DocEntAlterados.Add(DocEntInfo)
                             End If
                         Next
 
-                        DocEntRepositorio.Save(False)
+                        Try
+                            DocEntRepositorio.Save(False)
+                        Finally
+                            For Each docAlterado In DocEntAlterados
+                                docAlterado.NumMemd_medve = numMunicipioDesc
+                            Next
+                        End Try
                     End If
                 Next
             End If
@@ -1036,7 +1045,7 @@ Public Class MDFEletronico
 
             resultado.Sucesso = True
 
-            situacao = RetornarSituacaoMDFe(xu.Empresa_me, xu.Num_me)
+            situacao = RetornarSituacaoMDFe(codigoEmpresa, numeroManifesto)
 
             motivo = validacoesManifesto.MotivoNaoPodeAlterar(situacao)
             ' A non-empty reason blocks the change and becomes the message.
