@@ -126,7 +126,7 @@ Namespace ClassesDeNegocio.MDFe
             Dim fld2 As FieldInfo = Me.GetType.BaseType.GetField("_" & columnName, System.Reflection.BindingFlags.Instance Or System.Reflection.BindingFlags.NonPublic)
 
             If fld2.FieldType.Name = "Int64" Then
-                fld2.SetValue(Me, [Int64].Parse(Nothing))
+                fld2.SetValue(Me, CType(Nothing, Int64))
             Else
                 fld2.SetValue(Me, Nothing)
             End If
@@ -437,7 +437,7 @@ Namespace ClassesDeNegocio.MDFe
             Dim fld2 As FieldInfo = Me.GetType.BaseType.GetField("_" & columnName, System.Reflection.BindingFlags.Instance Or System.Reflection.BindingFlags.NonPublic)
 
             If fld2.FieldType.Name = "Int64" Then
-                fld2.SetValue(Me, [Int64].Parse(Nothing))
+                fld2.SetValue(Me, CType(Nothing, Int64))
             Else
                 fld2.SetValue(Me, Nothing)
             End If
@@ -563,7 +563,7 @@ Namespace ClassesDeNegocio.MDFe
             Dim fld2 As FieldInfo = Me.GetType.BaseType.GetField("_" & columnName, System.Reflection.BindingFlags.Instance Or System.Reflection.BindingFlags.NonPublic)
 
             If fld2.FieldType.Name = "Int64" Then
-                fld2.SetValue(Me, [Int64].Parse(Nothing))
+                fld2.SetValue(Me, CType(Nothing, Int64))
             Else
                 fld2.SetValue(Me, Nothing)
             End If
