@@ -134,7 +134,7 @@ Namespace ClassesDeNegocio.MDFe
 			' with a leading underscore. For example, "Num_mec" reads the field "_Num_mec".
 			Dim fi As System.Reflection.FieldInfo = Me.GetType().BaseType().GetField("_" + (columnName), System.Reflection.BindingFlags.NonPublic Or System.Reflection.BindingFlags.Instance)
 			If fi.FieldType.Name = "Int64" Then
-				fi.SetValue(Me, Int64.Parse(Nothing))
+				fi.SetValue(Me, CType(Nothing, Int64))
 			Else
 				fi.SetValue(Me, Nothing)
 			End If
