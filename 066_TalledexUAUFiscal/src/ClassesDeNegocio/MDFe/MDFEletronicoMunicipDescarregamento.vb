@@ -159,7 +159,7 @@ Namespace ClassesDeNegocio.MDFe
             myFieldInfo = MyBase.GetType().BaseType.GetField("_" + columnName, System.Reflection.BindingFlags.Instance Or System.Reflection.BindingFlags.NonPublic)
 
             If myFieldInfo.FieldType.Name = "Int64" Then
-                myFieldInfo.SetValue(Me, Int64.Parse(Nothing))
+                myFieldInfo.SetValue(Me, CType(Nothing, Int64))
             Else
                 myFieldInfo.SetValue(Me, Nothing)
             End If
