@@ -134,7 +134,7 @@ Namespace ClassesDeNegocio.MDFe
 			' column. For example, "UF_mep" reads "_UF_mep".
 			Dim fi As System.Reflection.FieldInfo = Me.GetType().BaseType().GetField("_" + (columnName), System.Reflection.BindingFlags.NonPublic Or System.Reflection.BindingFlags.Instance)
 			If fi.FieldType.Name = "Int64" Then
-				fi.SetValue(Me, Int64.Parse(Nothing))
+				fi.SetValue(Me, 0L)
 			Else
 				fi.SetValue(Me, Nothing)
 			End If
