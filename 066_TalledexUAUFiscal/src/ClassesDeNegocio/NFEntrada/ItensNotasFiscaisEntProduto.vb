@@ -166,7 +166,7 @@ Namespace ClassesDeNegocio.NFEntrada
             Dim fieldInfo As System.Reflection.FieldInfo = MyBase.GetType().BaseType().GetField("_" & columnName, System.Reflection.BindingFlags.Instance Or System.Reflection.BindingFlags.NonPublic)
 
             If fieldInfo.FieldType.Name = "Int64" Then
-                fieldInfo.SetValue(Me, Long.Parse(Nothing))
+                fieldInfo.SetValue(Me, CLng(Nothing))
             Else
                 ' Every field type other than Int64 gets Nothing. IsColumnNullBase reports this as
                 ' null for reference-typed and nullable fields.
