@@ -33,7 +33,7 @@ Public Class ItensNotasFiscaisEntServico
 
             negocio.Where.EmpresaNfe_infe.Value = CodigoEmpresa
             negocio.Where.Num_infe.Value = NumeroNF
-            negocio.Query.AddOrderBy("Num_infe", DAL.WhereParameter.Dir.ASC)
+            negocio.Query.AddOrderBy("Item_Infe", DAL.WhereParameter.Dir.ASC)
             ' "AND" requires both the company and the note number to match.
             negocio.Query.Load("AND")
 
