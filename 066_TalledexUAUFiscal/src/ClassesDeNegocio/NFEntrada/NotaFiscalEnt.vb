@@ -544,7 +544,7 @@ Namespace ClassesDeNegocio.NFEntrada
                     Case GerNotaFiscalEntrada.TipoNF.ProdutoServico
                         If ListaItensProdutos.Count > 0 Then
                             For Each ItemProduto As ItensNotasFiscaisEntProduto In ListaItensProdutos
-                                ResultadoValidacao.AddResultado(ItemProduto.Validar(NotaFiscalEnt.Especie_nfe, NotaFiscalEnt.UFNf_nfe, UFFornecedor, NotaFiscalEnt.NFePropria_nfe, PermiteCFOPDeExceção, NotaFiscalEntElet.Situacao_nfee), True)
+                                ResultadoValidacao.AddResultado(ItemProduto.Validar(NotaFiscalEnt.Especie_nfe, NotaFiscalEnt.UFNf_nfe, UFFornecedor, NotaFiscalEnt.NFePropria_nfe, PermiteCFOPDeExceção, NotaFiscalEntElet.CRT_nfee), True)
                             Next
                             ResultadoValidacao.AddResultado(NotaFiscalEntTotalProduto.Validar(), True)
                         Else
