@@ -266,7 +266,7 @@ Namespace ClassesDeNegocio.NFEntrada
             Dim f As FieldInfo = Me.GetType.BaseType().GetField("_" & columnName, BindingFlags.NonPublic Or BindingFlags.Instance)
 
             If f.FieldType.Name = "Int64" Then
-                f.SetValue(Me, Int64.Parse(Nothing))
+                f.SetValue(Me, CType(Nothing, Int64))
             Else
                 f.SetValue(Me, Nothing)
             End If
@@ -382,7 +382,7 @@ Namespace ClassesDeNegocio.NFEntrada
             Dim f As FieldInfo = Me.GetType.BaseType().GetField("_" & columnName, BindingFlags.NonPublic Or BindingFlags.Instance)
 
             If f.FieldType.Name = "Int64" Then
-                f.SetValue(Me, Int64.Parse(Nothing))
+                f.SetValue(Me, CType(Nothing, Int64))
             Else
                 f.SetValue(Me, Nothing)
             End If
@@ -597,7 +597,7 @@ Namespace ClassesDeNegocio.NFEntrada
             Dim f As FieldInfo = Me.GetType.BaseType().GetField("_" & columnName, BindingFlags.NonPublic Or BindingFlags.Instance)
 
             If f.FieldType.Name = "Int64" Then
-                f.SetValue(Me, Int64.Parse(Nothing))
+                f.SetValue(Me, CType(Nothing, Int64))
             Else
                 f.SetValue(Me, Nothing)
             End If
