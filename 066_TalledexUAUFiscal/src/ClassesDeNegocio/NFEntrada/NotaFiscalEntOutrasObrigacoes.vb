@@ -164,7 +164,7 @@ Namespace ClassesDeNegocio.NFEntrada
             myFieldInfo = MyBase.GetType().BaseType.GetField("_" + columnName, System.Reflection.BindingFlags.Instance Or System.Reflection.BindingFlags.NonPublic)
 
             If myFieldInfo.FieldType.Name = "Int64" Then
-                myFieldInfo.SetValue(Me, Int64.Parse(Nothing))
+                myFieldInfo.SetValue(Me, CLng(Nothing))
             Else
                 myFieldInfo.SetValue(Me, Nothing)
             End If
@@ -305,7 +305,7 @@ Namespace ClassesDeNegocio.NFEntrada
             myFieldInfo = MyBase.GetType().BaseType.GetField("_" + columnName, System.Reflection.BindingFlags.Instance Or System.Reflection.BindingFlags.NonPublic)
 
             If myFieldInfo.FieldType.Name = "Int64" Then
-                myFieldInfo.SetValue(Me, Int64.Parse(Nothing))
+                myFieldInfo.SetValue(Me, CLng(Nothing))
             Else
                 myFieldInfo.SetValue(Me, Nothing)
             End If
