@@ -74,7 +74,7 @@ Namespace ClassesDeNegocio.NFEntrada
             ' the lookup goes through BaseType. The field name is "_" followed by the column name.
             Dim field As System.Reflection.FieldInfo = Me.GetType().BaseType.GetField("_" & columnName, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic)
             If field.FieldType.Name = "Int64" Then
-                field.SetValue(Me, Long.Parse(CType(Nothing, String)))
+                field.SetValue(Me, CType(Nothing, Long))
             Else
                 field.SetValue(Me, Nothing)
             End If
