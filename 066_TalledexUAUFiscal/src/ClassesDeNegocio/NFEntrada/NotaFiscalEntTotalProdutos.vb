@@ -319,7 +319,7 @@ Public Class NotaFiscalEntTotalProdutos
         field = Me.GetType.BaseType.GetField("_" + columnName, System.Reflection.BindingFlags.Instance Or System.Reflection.BindingFlags.NonPublic)
 
         If field.FieldType.Name = "Int64" Then
-            field.SetValue(Me, Int64.Parse(Nothing))
+            field.SetValue(Me, CType(Nothing, Int64))
         Else
             field.SetValue(Me, Nothing)
         End If
