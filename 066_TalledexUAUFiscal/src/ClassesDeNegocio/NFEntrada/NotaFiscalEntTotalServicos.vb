@@ -508,9 +508,9 @@ Namespace ClassesDeNegocio.NFEntrada
                 objNotafiscal.ValIBSUF_nfets = Me.ValIBSUF_nfets
                 objNotafiscal.ValIBSMunicipio_nfets = Me.ValIBSMunicipio_nfets
 
-                objNotafiscal.CodImpostoCBS_nfets = Me.CodImpostoCBS_nfets
-                objNotafiscal.CodImpostoIBSUF_nfets = Me.CodImpostoIBSUF_nfets
-                objNotafiscal.CodImpostoIBSMun_nfets = Me.CodImpostoIBSMun_nfets
+                If Not String.IsNullOrEmpty(Me.CodImpostoCBS_nfets) Then objNotafiscal.CodImpostoCBS_nfets = Me.CodImpostoCBS_nfets
+                If Not String.IsNullOrEmpty(Me.CodImpostoIBSUF_nfets) Then objNotafiscal.CodImpostoIBSUF_nfets = Me.CodImpostoIBSUF_nfets
+                If Not String.IsNullOrEmpty(Me.CodImpostoIBSMun_nfets) Then objNotafiscal.CodImpostoIBSMun_nfets = Me.CodImpostoIBSMun_nfets
 
                 objNotafiscal.ISSPossuiDiferencaXML_nfets = Me.ISSPossuiDiferencaXML_nfets
                 objNotafiscal.IRRFPossuiDiferencaXML_nfets = Me.IRRFPossuiDiferencaXML_nfets
@@ -538,7 +538,7 @@ Namespace ClassesDeNegocio.NFEntrada
             ' exactly.
             Dim field As FieldInfo = Me.GetType.BaseType.GetField("_" + columnName, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic)
             If field.FieldType.Name = "Int64" Then
-                field.SetValue(Me, Int64.Parse(Nothing))
+                field.SetValue(Me, CType(Nothing, Int64))
             Else
                 field.SetValue(Me, Nothing)
             End If
