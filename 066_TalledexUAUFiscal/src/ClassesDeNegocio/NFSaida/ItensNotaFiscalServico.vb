@@ -356,9 +356,11 @@ Namespace ClassesDeNegocio.NFSaida
                         resultadoValidacao.AddMensagem("Informe o código do serviço.")
                         resultadoValidacao.Sucesso = False
                     Else
-                        resultadoValidacao = MetodosGerais.ValidarCodigo(itemNF.NumServ_inf, False, "", False)
-                        If Not resultadoValidacao.Sucesso Then
+                        Dim resultadoCodigo As ResultadoExecucao = MetodosGerais.ValidarCodigo(itemNF.NumServ_inf, False, "", False)
+                        If Not resultadoCodigo.Sucesso Then
+                            resultadoValidacao.AddResultado(resultadoCodigo, True)
                             resultadoValidacao.AddMensagem($"O código do serviço {itemNF.NumServ_inf} informado é inválido.")
+                            resultadoValidacao.Sucesso = False
                         End If
                     End If
 
@@ -495,7 +497,7 @@ Namespace ClassesDeNegocio.NFSaida
             Dim reflexapropriedade = Me.GetType().BaseType().GetField("_" + columnName, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic)
 
             If reflexapropriedade.FieldType.Name = "Int64" Then
-                reflexapropriedade.SetValue(Me, Int64.Parse(vbNullString))
+                reflexapropriedade.SetValue(Me, Nothing)
             Else
                 ' Writing Nothing is what IsColumnNullBase reads back as null; for a non-nullable
                 ' value type field SetValue stores the type's default instead.
