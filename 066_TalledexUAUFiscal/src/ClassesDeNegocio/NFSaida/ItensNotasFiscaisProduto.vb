@@ -491,7 +491,7 @@ Namespace ClassesDeNegocio.NFSaida
             Select Case fie.FieldType.Name
 
                 Case "Int64"
-                    fie.SetValue(Me, [Int64].Parse(Nothing))
+                    fie.SetValue(Me, 0L)
 
                 Case Else
 
