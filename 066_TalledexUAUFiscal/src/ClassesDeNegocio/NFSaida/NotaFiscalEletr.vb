@@ -217,7 +217,7 @@ Public Class NotaFiscalEletr
         Dim field As System.Reflection.FieldInfo = MyBase.GetType().BaseType.GetField("_" & columnName, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic)
 
         If field.FieldType.Name = "Int64" Then
-            field.SetValue(Me, Int64.Parse(Nothing))
+            field.SetValue(Me, CLng(Nothing))
         Else
             field.SetValue(Me, Nothing)
         End If
