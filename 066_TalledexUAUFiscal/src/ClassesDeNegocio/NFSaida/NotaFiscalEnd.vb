@@ -389,6 +389,7 @@ Namespace ClassesDeNegocio.NFSaida
                 resultadoExecucao.Sucesso = True
 
                 For Each endereco In nFEndereco
+                    mensagem.Clear()
                     'Endereço Destino
 
                     Select Case endereco.Tipo_NfEnd
