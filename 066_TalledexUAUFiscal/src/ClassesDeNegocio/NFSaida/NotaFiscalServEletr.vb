@@ -313,7 +313,7 @@ Namespace ClassesDeNegocio.NFSaida
                                 ON NotasFiscais.CodPes_nf = Pessoas.Cod_pes                  
                             WHERE EmpresaNfSub_nfse = {0} 
                                 AND NumNfSub_nfse = {1}
-                                AND CAST(Empresa_nfse AS VARCHAR) + '-' + CAST(NumNf_nfse AS VARCHAR) <> '{2} +-+ {3}'", codigoEmpresa, numeroNF, codigoEmpresa, numeroNF)
+                                AND CAST(Empresa_nfse AS VARCHAR) + '-' + CAST(NumNf_nfse AS VARCHAR) <> '{2}-{3}'", codigoEmpresa, numeroNF, codigoEmpresa, numeroNF)
 
                 NotaFiscalServEletr.loadDefaultView(SQL)
 
@@ -346,7 +346,7 @@ Namespace ClassesDeNegocio.NFSaida
         Public Sub SetColumnNullBase(ByVal columnName As String)
             Dim fi As System.Reflection.FieldInfo = Me.GetType().BaseType().GetField("_" + columnName, System.Reflection.BindingFlags.NonPublic Or System.Reflection.BindingFlags.Instance)
             If fi.FieldType.Name = "Int64" Then
-                fi.SetValue(Me, Int64.Parse(Nothing))
+                fi.SetValue(Me, CLng(Nothing))
             Else
                 fi.SetValue(Me, Nothing)
             End If
