@@ -614,7 +614,7 @@ Namespace ClassesDeNegocio.NFSaida
             ' The field type is matched by its short name, so only a field declared as Int64 takes
             ' the first branch.
             If obj.FieldType.Name = "Int64" Then
-                obj.SetValue(Me, Int64.Parse(Nothing))
+                obj.SetValue(Me, CType(Nothing, Int64))
             Else
                 obj.SetValue(Me, Nothing)
             End If
