@@ -216,7 +216,7 @@ Namespace ClassesDeNegocio.NFSaida
         Public Sub SetColumnNullBase(ByVal columnName As String)
             Dim info As FieldInfo = Me.GetType().BaseType.GetField("_" + columnName, BindingFlags.NonPublic Or BindingFlags.Instance)
             If (info.FieldType.Name = "Int64") Then
-                info.SetValue(Me, Int64.Parse(Nothing))
+                info.SetValue(Me, CType(Nothing, Int64))
             Else
                 info.SetValue(Me, Nothing)
             End If
@@ -349,7 +349,7 @@ Namespace ClassesDeNegocio.NFSaida
         Public Sub SetColumnNullBase(ByVal columnName As String)
             Dim info As FieldInfo = Me.GetType().BaseType.GetField("_" + columnName, BindingFlags.NonPublic Or BindingFlags.Instance)
             If (info.FieldType.Name = "Int64") Then
-                info.SetValue(Me, Int64.Parse(Nothing))
+                info.SetValue(Me, CType(Nothing, Int64))
             Else
                 info.SetValue(Me, Nothing)
             End If
