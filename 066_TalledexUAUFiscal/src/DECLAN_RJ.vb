@@ -12,7 +12,7 @@ Public Class DECLAN_RJ
         Get
             ' Builds InscricaoEstadual_AnoReferencia_yyyy_MM_dd_HH_mm_ss.dcl from the current
             ' local time, giving each generated file a time-stamped name.
-            Return CStr(CStr("" + (Ident.InscricaoEstadual.Valor + "_")) + (Ident.AnoReferencia.Valor + "_")) + Format(Now, "yyyy") + "_" + Format(Now, "MM") + "_" + Format(Now, "dd") + "_" + Format(Now, "HH") + "_" + Format(Now, "mm") + "_" + Format(Now, "ss") + ".dcl"
+            Return CStr(CStr("" + (Ident.InscricaoEstadual.Valor + "_")) + (Ident.AnoReferencia.Valor + "_")) + Format(Now, "yyyy_MM_dd_HH_mm_ss") + ".dcl"
         End Get
     End Property
 End Class
