@@ -12,7 +12,7 @@ Public Class DIEFRecolhimentoNormal_PA
     ''' number. The Replace calls cover only "DIEF_" plus that number, never the period. For
     ''' example, "0123" with period "2020" gives "DIEF_123_2020.txt".
     ''' </summary>
-    Public ReadOnly Property getNomeArquivo() As String
+    Public Overrides ReadOnly Property getNomeArquivo() As String
         Get
             Return ("DIEF_" & Val(Me.RegContrib.IncEstadual.Valor)).Replace(".", "").Replace(",", "") & ("_" & Me.RegContrib.PeriodoReferencia.Valor & ".txt")
         End Get
