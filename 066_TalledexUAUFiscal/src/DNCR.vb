@@ -7,8 +7,8 @@ Public Class DNCR
     Inherits Comp.EstruturaBase
 
     ''' <summary>
-    ''' This starts as Nothing and is a separate list from DetalheReg40. Assign it before calling
-    ''' AdicionarReg40, or the Add fails.
+    ''' This starts as Nothing and is a separate list from DetalheReg40. AdicionarReg40 creates it
+    ''' when it is still Nothing.
     ''' </summary>
     Private _listaReg40 As List(Of Reg40DNCR)
 
@@ -28,6 +28,9 @@ Public Class DNCR
     Public Sub AdicionarReg40(ByVal registro As Reg40DNCR)
         ' A Nothing record is skipped without notice.
         If (registro IsNot Nothing) Then
+            If (ListaReg40 Is Nothing) Then
+                ListaReg40 = New List(Of Reg40DNCR)
+            End If
             ListaReg40.Add(registro)
         End If
     End Sub
