@@ -72,7 +72,9 @@ Public Class DTONotaFiscalEntrada
     End Sub
 
     Public Sub DeletarOutraObrigacao()
-        ListaObsLanc.Clear()
+        For i As Integer = 0 To ListaObsLanc.Count - 1
+            ListaObsLanc(i).OutrasObrigacoes.Clear()
+        Next
     End Sub
 
     Public Sub DeletarItensProdutos()
