@@ -106,7 +106,7 @@ Namespace EFDREINF.Comunicacao.Servicos.Modelo
                 Sr.Deserializar(elementoXML.OuterXml, objRetorno, erro)
                 Deserializa = objRetorno
             Catch ex As Exception
-                Throw erro
+                Throw
             End Try
         End Function
 
