@@ -140,6 +140,17 @@ Namespace EFDREINF.Comunicacao.v1_3_0.EnvioLote
         End Property
 
         '''<remarks/>
+        <XmlIgnoreAttribute()>
+        Public Property eventoSpecified() As Boolean
+            Get
+                Return Me._eventosSpecified
+            End Get
+            Set(value As Boolean)
+                Me._eventosSpecified = value
+            End Set
+        End Property
+
+        '''<remarks/>
         <XmlAttributeAttribute()>
         Public Property grupo() As Integer
             Get
