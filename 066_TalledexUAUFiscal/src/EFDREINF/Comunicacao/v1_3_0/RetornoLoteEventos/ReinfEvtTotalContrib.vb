@@ -320,6 +320,7 @@ Namespace EFDREINF.Comunicacao.v1_3_0.RetornoTotalizadorContribuinte
 
         Private _id As String
 
+        <System.Xml.Serialization.XmlAttributeAttribute()>
         Public Property id() As String
             Get
                 Return Me._id
