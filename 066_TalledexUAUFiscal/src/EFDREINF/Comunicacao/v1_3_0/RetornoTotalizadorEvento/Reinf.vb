@@ -210,10 +210,9 @@ Public Class ReinfEvtTotalInfoRecEv
     End Property
 
     ''' <summary>
-    ''' Mapped as xs:date, so only year, month and day are written. Any time of day is dropped, and
-    ''' values read back are at midnight.
+    ''' Mapped as xs:dateTime, so the date and the time of day are both read and written.
     ''' </summary>
-    <System.Xml.Serialization.XmlElementAttribute(DataType:="date", Order:=1)> _
+    <System.Xml.Serialization.XmlElementAttribute(DataType:="dateTime", Order:=1)> _
     Public Property dhProcess() As Date
         Get
             Return Me.dhProcessField
