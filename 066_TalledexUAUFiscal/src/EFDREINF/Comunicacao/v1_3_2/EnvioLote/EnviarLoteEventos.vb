@@ -118,6 +118,10 @@ Public Class ReinfEnvioLoteEventos
         End Set
     End Property
     
+    Public Function ShouldSerializeevento() As Boolean
+        Return Me._eventosSpecified
+    End Function
+    
     <System.Xml.Serialization.XmlAttributeAttribute()>  _
     Public Property grupo() As Integer
         Get
