@@ -124,6 +124,16 @@ Namespace EFDREINF.Comunicacao.v1_4_0.EnvioLote
             End Set
         End Property
 
+        <XmlIgnore()>
+        Public Property eventoSpecified As Boolean
+            Get
+                Return Me._eventosSpecified
+            End Get
+            Set(ByVal Value As Boolean)
+                Me._eventosSpecified = Value
+            End Set
+        End Property
+
         ''' <summary>
         ''' Written as an attribute. Being Int32 it always has a value, 0 when unset, so
         ''' grupoSpecified alone decides whether it is written.
