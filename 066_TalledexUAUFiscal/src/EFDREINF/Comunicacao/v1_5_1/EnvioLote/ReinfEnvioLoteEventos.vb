@@ -125,6 +125,10 @@ Namespace EFDREINF.Comunicacao.v1_5_1.EnvioLote
             End Set
         End Property
         
+        Public Function ShouldSerializeevento() As Boolean
+            Return Me.eventosSpecified
+        End Function
+        
         <System.Xml.Serialization.XmlIgnoreAttribute()>  _
         Public Property eventosSpecified() As Boolean
             Get
