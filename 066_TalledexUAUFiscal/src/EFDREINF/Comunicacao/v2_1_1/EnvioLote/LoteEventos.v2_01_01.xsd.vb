@@ -124,6 +124,16 @@ Namespace EFDREINF.Comunicacao.v2_1_1.EnvioLote
             End Set
         End Property
 
+        <System.Xml.Serialization.XmlIgnoreAttribute()> _
+        Public Property eventoSpecified() As Boolean
+            Get
+                Return Me._eventosSpecified
+            End Get
+            Set(ByVal value As Boolean)
+                Me._eventosSpecified = value
+            End Set
+        End Property
+
         ''' <summary>
         ''' Written as an attribute, not a child element. As an Integer, the value read back must
         ''' fit Int32.
