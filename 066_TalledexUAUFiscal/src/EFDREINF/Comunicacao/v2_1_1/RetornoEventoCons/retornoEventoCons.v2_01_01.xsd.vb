@@ -64,8 +64,8 @@ Namespace EFDREINF.Comunicacao.v2_1_1.RetornoEventoCons
     Public Class ReinfEvtRetCons
 
         ''' <summary>
-        ''' Every serialized member here sets Order. XmlSerializer rejects a class where only some
-        ''' members do, so any new member needs an Order too.
+        ''' Every serialized element member here sets Order. XmlSerializer rejects a class where only some
+        ''' element members do, so any new element member needs an Order too.
         ''' </summary>
         Private ideEventoField As ReinfEvtRetConsIdeEvento
 
@@ -80,7 +80,7 @@ Namespace EFDREINF.Comunicacao.v2_1_1.RetornoEventoCons
         Private infoTotalCRField As ReinfEvtRetConsInfoTotalCR
 
         ''' <summary>
-        ''' Order 6 makes id the last child element, written after infoTotalCR.
+        ''' id is written as an attribute of the evtRetCons element, not as a child element.
         ''' </summary>
         Private idField As String
 
@@ -166,7 +166,7 @@ Namespace EFDREINF.Comunicacao.v2_1_1.RetornoEventoCons
         End Property
 
         '''<remarks/>
-        <System.Xml.Serialization.XmlElementAttribute(DataType:="ID", Order:=6)> _
+        <System.Xml.Serialization.XmlAttributeAttribute(DataType:="ID")> _
         Public Property id() As String
             Get
                 Return Me.idField
