@@ -13,8 +13,9 @@ Namespace EFDREINF.Comunicacao.v2_1_2.RetornoEventoCons
 Partial Public Class ReinfEvtRetCons
     
     ''' <summary>
-    ''' Root of the reply. Every serialized member carries an XmlElement Order. Once any member of a
-    ''' class has Order, XmlSerializer requires it on all of them, so a new property needs one too.
+    ''' Root of the reply. Every serialized element member carries an XmlElement Order. Once any element
+    ''' member of a class has Order, XmlSerializer requires it on all of them, so a new element property
+    ''' needs one too.
     ''' The numbers set the sequence in which the child elements are written. Reply elements that
     ''' match no property are skipped without error, and the matching property keeps its default.
     ''' </summary>
@@ -116,7 +117,7 @@ Partial Public Class ReinfEvtRetCons
     ''' DataType "ID" makes this an xs:ID value, which must be an NCName. It cannot start with a
     ''' digit and cannot contain spaces or colons.
     ''' </summary>
-    <XmlElement(DataType:="ID", Order:=6)>
+    <XmlAttribute(DataType:="ID")>
     Public Property id As String
         Get
             Return Me.idField
