@@ -194,9 +194,10 @@ Namespace EFDREINF.Eventos.Classes.Contribuinte
         End Property
         ''' <summary>
         ''' Date defaults to Date.MinValue, and that default is written if the flag is turned on
-        ''' without setting a date. No DataType is given, so the value is written as a full
-        ''' date-time with time of day, not as a date alone.
+        ''' without setting a date. DataType is date, so the value is written as a date alone,
+        ''' with no time of day.
         ''' </summary>
+        <XmlElement(DataType:="date")>
         Public Property dtTransfFinsLucr() As Date
             Get
                 Return Me._dtTransfFinsLucr
@@ -217,6 +218,7 @@ Namespace EFDREINF.Eventos.Classes.Contribuinte
         ''' <summary>
         ''' Same rule as dtTransfFinsLucr: set dtObitoSpecified only together with a real date.
         ''' </summary>
+        <XmlElement(DataType:="date")>
         Public Property dtObito() As Date
             Get
                 Return Me._dtObito
