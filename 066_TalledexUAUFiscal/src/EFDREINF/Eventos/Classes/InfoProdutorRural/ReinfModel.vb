@@ -68,8 +68,8 @@ Namespace EFDREINF.Eventos.Classes.InfoProdutorRural
         Private _infoComProdSpecified As Boolean
 
         ''' <summary>
-        ''' With no XmlAttribute marker, id is serialized as a child element named id, not as an
-        ''' attribute of evtComProd.
+        ''' With the XmlAttribute marker on its property, id is serialized as an attribute of
+        ''' evtComProd, not as a child element named id.
         ''' </summary>
         Private _id As String
 
@@ -143,6 +143,7 @@ Namespace EFDREINF.Eventos.Classes.InfoProdutorRural
             End Set
         End Property
 
+        <System.Xml.Serialization.XmlAttributeAttribute()>
         Public Property id() As String
             Get
                 Return Me._id
