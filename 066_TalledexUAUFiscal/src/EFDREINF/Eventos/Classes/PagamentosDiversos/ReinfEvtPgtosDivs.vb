@@ -129,7 +129,7 @@ Namespace EFDREINF.Eventos.Classes.PagamentosDiversos
         ''' Typed as xs:ID, so the value must be a valid XML name; for example, it cannot start with
         ''' a digit. IdSpecified starts False, so Id is omitted until that flag is set.
         ''' </summary>
-        <System.Xml.Serialization.XmlElementAttribute(DataType:="ID")> _
+        <System.Xml.Serialization.XmlAttributeAttribute(DataType:="ID")> _
         Public Property Id() As String
             Get
                 Return Me._Id
