@@ -765,6 +765,16 @@ Namespace EFDREINF.Eventos.Classes.RecursoRepassadoAssociacao
                 Me._tpProcRetSpecified = value
             End Set
         End Property
+
+        <System.Xml.Serialization.XmlIgnoreAttribute()>
+        Public Property tpProcSpecified As Boolean
+            Get
+                Return Me._tpProcRetSpecified
+            End Get
+            Set
+                Me._tpProcRetSpecified = value
+            End Set
+        End Property
         ''' <summary>
         ''' Kept as String so leading zeros and separators are written as given.
         ''' </summary>
