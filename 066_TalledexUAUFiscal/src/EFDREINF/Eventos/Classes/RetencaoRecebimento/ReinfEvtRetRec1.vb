@@ -26,8 +26,8 @@ Public Class ReinfEvtRetRec
     Private _ideEstabSpecified As Boolean
     
     ''' <summary>
-    ''' id has no XmlAttribute, so it is written as a child element named id, not as an attribute of
-    ''' the root.
+    ''' id carries XmlAttribute, so it is written as an attribute of the root, not as a child element
+    ''' named id.
     ''' </summary>
     Private _id As String
     
@@ -114,6 +114,7 @@ Public Class ReinfEvtRetRec
     End Property
     
     '''<remarks/>
+    <System.Xml.Serialization.XmlAttributeAttribute()>  _
     Public Property id() As String
         Get
             Return Me._id
@@ -493,9 +494,8 @@ End Class
 Public Class ReinfEvtRetRecIdeEstabIdeFontIdeRendInfoRec
     
     ''' <summary>
-    ''' No DataType is set, so XmlSerializer writes this Date as xs:dateTime, not as a bare date. A
-    ''' value built from a day alone still carries T00:00:00, and the DateTimeKind decides whether
-    ''' an offset is added.
+    ''' DataType is date, so XmlSerializer writes this Date as xs:date, a bare date. The time part
+    ''' and the DateTimeKind are not written.
     ''' </summary>
     Private _dtFG As Date
     
@@ -549,6 +549,7 @@ Public Class ReinfEvtRetRecIdeEstabIdeFontIdeRendInfoRec
     End Sub
     
     '''<remarks/>
+    <System.Xml.Serialization.XmlElementAttribute(DataType:="date")>  _
     Public Property dtFG() As Date
         Get
             Return Me._dtFG
