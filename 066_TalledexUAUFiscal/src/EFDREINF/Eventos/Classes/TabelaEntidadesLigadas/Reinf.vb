@@ -139,7 +139,12 @@ Partial Public Class ReinfEvtTabLigInfoLigAlteracaoIdeEntLig
       Me.fimValidSpecified = False
    End Sub
 
+   <System.Xml.Serialization.XmlElement("tpEntLig")>
    Public Property tpEntLigc As Byte
+
+   Public Function ShouldSerializetpEntLigc() As Boolean
+      Return Me.tpEntLigSpecified
+   End Function
 
    <System.Xml.Serialization.XmlIgnore()>
    Public Property tpEntLigSpecified As Boolean
