@@ -14,6 +14,16 @@ Public Class TRegistroOcorrencias
     <XmlIgnore> _
     Public Property tipoSpecified As Boolean = False
 
+    <XmlIgnore> _
+    Public Property tpOcorrSpecified As Boolean
+        Get
+            Return tipoSpecified
+        End Get
+        Set(value As Boolean)
+            tipoSpecified = value
+        End Set
+    End Property
+
     Public Property localErroAviso As String
 
     ''' <summary>
