@@ -41,8 +41,9 @@ Public Class ReinfEvtEspDesportivo
    Public Property ideContriSpecified() As Boolean
 
    ''' <summary>
-   ''' Written as a child element, not an attribute, and only when idSpecified is True.
+   ''' Written as an attribute, and only when idSpecified is True.
    ''' </summary>
+   <XmlAttributeAttribute()>
    Public Property id() As String
 
    <XmlIgnoreAttribute()> _
