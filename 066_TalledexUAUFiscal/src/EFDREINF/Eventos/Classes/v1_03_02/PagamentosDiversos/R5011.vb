@@ -145,7 +145,7 @@ Namespace EFDREINF.Eventos.Classes.v1_03_02.PagamentosDiversos
     ''' Typed as xs:ID, which the XML Schema standard restricts to an XML name: no leading digit and
     ''' no spaces.
     ''' </summary>
-    <System.Xml.Serialization.XmlElementAttribute(DataType:="ID")>
+    <System.Xml.Serialization.XmlAttributeAttribute(DataType:="ID")>
     Public Property Id() As String
       Get
         Return Me._Id
