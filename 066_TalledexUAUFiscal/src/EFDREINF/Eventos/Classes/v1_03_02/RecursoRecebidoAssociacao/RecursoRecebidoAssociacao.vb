@@ -106,9 +106,10 @@ Namespace EFDREINF.Eventos.Classes.v1_03_02.RecursoRecebidoAssociacao
         End Property
 
         ''' <summary>
-        ''' No attribute mapping is applied to id here, so it is written as an id child element, not
-        ''' as an attribute. idSpecified governs it like the other fields.
+        ''' Mapped to the id attribute of the event element, not written as a child element.
+        ''' idSpecified governs it like the other fields.
         ''' </summary>
+        <System.Xml.Serialization.XmlAttributeAttribute()> _
         Public Property id() As String
             Get
                 Return Me._id
