@@ -43,8 +43,9 @@ Partial Public Class ReinfEvtEspDesportivo
 
 
    ''' <summary>
-   ''' With no attribute mapping, id is written as a child element, not as an XML attribute.
+   ''' id is written as an XML attribute of the event.
    ''' </summary>
+   <XmlAttributeAttribute()>
    Public Property id As String
 
    <XmlIgnoreAttribute()>
