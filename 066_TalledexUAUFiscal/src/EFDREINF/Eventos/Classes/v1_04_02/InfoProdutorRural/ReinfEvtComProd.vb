@@ -50,6 +50,7 @@ Namespace EFDREINF.Eventos.Classes.v1_04_02.InfoProdutorRural
       End Set
     End Property
 
+    <System.Xml.Serialization.XmlAttributeAttribute()> _
     Public Property id() As String
       Get
         Return Me._id
