@@ -55,7 +55,7 @@ Namespace EFDREINF.Eventos.Classes.v1_04_02.PagamentosDiversos
         ''' The ID data type makes this an xs:ID. The text must be an NCName (no leading digit,
         ''' space or colon) and unique within the document.
         ''' </summary>
-        <System.Xml.Serialization.XmlElementAttribute(DataType:="ID")> _
+        <System.Xml.Serialization.XmlAttributeAttribute(DataType:="ID")> _
         Public Property Id() As String
 
         <System.Xml.Serialization.XmlIgnoreAttribute()> _
