@@ -94,6 +94,7 @@ Public Class ReinfEvtEspDesportivo
         End Set
     End Property
     
+    <System.Xml.Serialization.XmlAttributeAttribute()>  _
     Public Property id() As String
         Get
             Return Me.idField
