@@ -134,9 +134,10 @@ Namespace EFDREINF.Eventos.Classes.v1_05_01.InfoProdutorRural
         End Property
 
         ''' <summary>
-        ''' id carries no XmlAttribute, so it is written as a child element named id, not as an
-        ''' attribute. It appears only when idSpecified is True.
+        ''' id carries XmlAttribute, so it is written as an attribute named id, not as a child
+        ''' element. It appears only when idSpecified is True.
         ''' </summary>
+        <XmlAttributeAttribute()>
         Public Property id As String
             Get
                 Return _id
