@@ -95,10 +95,10 @@ Public Class ReinfEvtPgtosDivs
     End Property
 
     ''' <summary>
-    ''' Written as a child element, not an attribute. Its schema type is xs:ID, which allows only
+    ''' Written as an attribute, not a child element. Its schema type is xs:ID, which allows only
     ''' NCName values: no spaces and no leading digit.
     ''' </summary>
-    <XmlElementAttribute(DataType:="ID")>
+    <XmlAttributeAttribute(DataType:="ID")>
     Public Property Id() As String
         Get
             Return Me._Id
