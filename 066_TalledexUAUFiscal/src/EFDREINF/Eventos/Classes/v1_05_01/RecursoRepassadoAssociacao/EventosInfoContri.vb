@@ -243,6 +243,16 @@ Namespace EFDREINF.Eventos.Classes.v1_05_01.RecursoRepassadoAssociacao
             End Set
         End Property
 
+        <System.Xml.Serialization.XmlIgnoreAttribute()> _
+        Public Property tpProcSpecified() As Boolean
+            Get
+                Return Me._tpProcRetSpecified
+            End Get
+            Set(ByVal value As Boolean)
+                Me._tpProcRetSpecified = value
+            End Set
+        End Property
+
         Public Property nrProc() As String
             Get
                 Return Me._nrProc
