@@ -164,10 +164,10 @@ Namespace EFDREINF.Eventos.Modelo
 
                         .AdicionaDicionario(Tag, TagClasse, "id", "id")
 
-                        .DefineMetodoConsulta(Tag, TagClasse, gerConsulta, "PreencherTagContribuinte", _EventoReinf.IdRegistro_evtr)
-
                         .TagConcluida(Tag) = True
                     End If
+
+                    .DefineMetodoConsulta(Tag, TagClasse, gerConsulta, "PreencherTagContribuinte", _EventoReinf.IdRegistro_evtr)
 
                     TiposUtil.PreencheTagTIdeCadastro(_EventoReinf, Dicionario)
                     TiposUtil.PreencheTagTContribuinte(_EventoReinf.EmpresaEscr_evtr, Dicionario)
