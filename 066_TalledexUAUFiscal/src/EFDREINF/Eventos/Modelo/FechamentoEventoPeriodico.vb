@@ -243,10 +243,10 @@ Namespace EFDREINF.Eventos.Modelo
                     .AppendFormat("DECLARE @MesReferencia AS DATETIME ")
 
                     ' The company code and month are written into the SQL text. The date is
-                    ' formatted month first, so the server must read the literal in month/day/year
-                    ' order.
+                    ' formatted as yyyyMMdd, which the server reads the same way whatever its
+                    ' date order setting.
                     .AppendFormat("SET @CodigoEmpresa = {0} ", EventoReinf.EmpresaEscr_evtr)
-                    .AppendFormat("SET @MesReferencia = '{0}' ", EventoReinf.DataInicio_evtr.ToString("MM/dd/yyyy"))
+                    .AppendFormat("SET @MesReferencia = '{0}' ", EventoReinf.DataInicio_evtr.ToString("yyyyMMdd"))
 
                     ' The outer SELECT reads the flag columns of the derived table InfoFech, which
                     ' lets the CASE test them by name.
@@ -276,7 +276,7 @@ Namespace EFDREINF.Eventos.Modelo
                         .AppendLine()
                     Next
                 End With
-                sql.AppendFormat("                   0 = 0 ")
+                sql.AppendFormat("                   0 = 1 ")
                 sql.AppendLine("                     ) ")
                 sql.AppendLine("               AND EmpresaEscr_evtr = @CodigoEmpresa ")
                 sql.AppendLine(String.Format("               AND Situacao_evtr = {0}", Int(1)))
