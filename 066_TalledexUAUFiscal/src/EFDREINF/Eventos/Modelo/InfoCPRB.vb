@@ -307,6 +307,8 @@ Namespace EFDREINF.Eventos.Modelo
                         ' codSusp is mapped as a long integer.
                         .AdicionaDicionario(Tabela, PropClasse, "codSusp", "codSusp", EnumDicionario.EnTipoColuna.Texto)
                         .AdicionaDicionario(Tabela, PropClasse, "vlrCPRBSusp", "vlrCPRBSusp")
+
+                        .TagConcluida(Tabela) = True
                     End If
 
                     .DefineMetodoConsulta(Tabela, PropClasse, Me, "ConsultarInfoTagEstabInfoProcesso")
