@@ -221,17 +221,17 @@ Namespace EFDREINF.Eventos.Modelo
                         ' ReinfUtil.FormataDataPadraoREINF before output.
                         .AdicionaFormatoItemTag(tag, objeto, "perApur", Nothing, GetType(ReinfUtil), "FormataDataPadraoREINF")
                         .TagConcluida(tag, objeto) = True
-
-                        .DefineMetodoConsulta(tag, objeto, gerConsultas, _
-                                              "ConsultarInfoEventoRecibo", _
-                                              evento.TipoAmbiente_evtr, _
-                                              evento.ProcEmissao_evtr, _
-                                              evento.VerProcEmissao_evtr, _
-                                              evento.DataInicio_evtr, _
-                                              evento.TipoEnvio_evtr, _
-                                              evento.ReciboEntrega_evtr)
-
                     End If
+
+                    .DefineMetodoConsulta(tag, objeto, gerConsultas, _
+                                          "ConsultarInfoEventoRecibo", _
+                                          evento.TipoAmbiente_evtr, _
+                                          evento.ProcEmissao_evtr, _
+                                          evento.VerProcEmissao_evtr, _
+                                          evento.DataInicio_evtr, _
+                                          evento.TipoEnvio_evtr, _
+                                          evento.ReciboEntrega_evtr)
+
                 End With
             Catch ex As Exception
                 Throw
@@ -681,11 +681,11 @@ Namespace EFDREINF.Eventos.Modelo
                 objeto = "ReinfEvtRetPFIdeEstabIdeBenefIdePgtoInfoPgtoInfoProcRetDedSuspBenefPen"
 
                 With Me.Dicionario
-                    If Not Dicionario.TagConcluida(tag) Then
+                    If Not Dicionario.TagConcluida(tag, objeto) Then
                         .AdicionaDicionario(tag, objeto, "cpfDep", "cpfDep", EnumDicionario.EnTipoColuna.Texto, False)
                         .AdicionaDicionario(tag, objeto, "vlrDepenSusp", "vlrDepenSusp", EnumDicionario.EnTipoColuna.Texto, False)
 
-                        .TagConcluida(tag) = True
+                        .TagConcluida(tag, objeto) = True
                     End If
 
                     .DefineMetodoConsulta(tag, objeto, Me, "ConsultarProcRetDepSuspBenfPen")
@@ -828,13 +828,13 @@ Namespace EFDREINF.Eventos.Modelo
                 objeto = "ReinfEvtRetPFIdeEstabIdeBenefIdePgtoInfoPgtoInfoProcJudDespProcJud"
 
                 With Me.Dicionario
-                    If Not Dicionario.TagConcluida(tag) Then
+                    If Not Dicionario.TagConcluida(tag, objeto) Then
                         .AdicionaDicionario(tag, objeto, "vlrDespCustas", "vlrDespCustas", EnumDicionario.EnTipoColuna.Texto, False)
                         .AdicionaDicionario(tag, objeto, "vlrDespAdvogados", "vlrDespAdvogados", EnumDicionario.EnTipoColuna.Texto, False)
                         .AdicionaDicionario(tag, objeto, "ideAdv", String.Empty, EnumDicionario.EnTipoColuna.Objeto, False)
 
 
-                        .TagConcluida(tag) = True
+                        .TagConcluida(tag, objeto) = True
                     End If
 
                     .DefineMetodoConsulta(tag, objeto, Me, "ConsultarDespProcJud")
@@ -855,13 +855,13 @@ Namespace EFDREINF.Eventos.Modelo
                 objeto = "ReinfEvtRetPFIdeEstabIdeBenefIdePgtoInfoPgtoInfoProcJudDespProcJudIdeAdv"
 
                 With Me.Dicionario
-                    If Not Dicionario.TagConcluida(tag) Then
+                    If Not Dicionario.TagConcluida(tag, objeto) Then
                         .AdicionaDicionario(tag, objeto, "tpInscAdv", "tpInscAdv", EnumDicionario.EnTipoColuna.Inteiro, False)
                         .AdicionaDicionario(tag, objeto, "nrInscAdv", "nrInscAdv", EnumDicionario.EnTipoColuna.Texto, False)
                         .AdicionaDicionario(tag, objeto, "vlrAdv", "vlrAdv", EnumDicionario.EnTipoColuna.Texto, False)
 
 
-                        .TagConcluida(tag) = True
+                        .TagConcluida(tag, objeto) = True
                     End If
 
                     .DefineMetodoConsulta(tag, objeto, Me, "ConsultarDespProcJudAdv")
