@@ -607,19 +607,18 @@ Partial Public Class InfoServPrest
             strID.AppendLine(vbTab & "    SUM(vlrTotalBruto) AS vlrTotalBruto, ")
             strID.AppendLine(vbTab & "    SUM(vlrTotalBaseRet) AS vlrTotalBaseRet, ")
             strID.AppendLine(vbTab & "    SUM(vlrTotalRetPrinc) AS vlrTotalRetPrinc, ")
-            strID.AppendLine(vbTab & "    vlrTotalRetAdic, ")
-            strID.AppendLine(vbTab & "    vlrTotalNRetPrinc, ")
-            strID.AppendLine(vbTab & "    vlrTotalNRetAdic, ")
-            strID.AppendLine(vbTab & "    indObra ")
+            strID.AppendLine(vbTab & "    SUM(vlrTotalRetAdic) AS vlrTotalRetAdic, ")
+            strID.AppendLine(vbTab & "    SUM(vlrTotalNRetPrinc) AS vlrTotalNRetPrinc, ")
+            strID.AppendLine(vbTab & "    SUM(vlrTotalNRetAdic) AS vlrTotalNRetAdic, ")
+            strID.AppendLine(vbTab & "    MAX(indObra) AS indObra ")
             strID.AppendLine($"FROM {DadosEvento.tabelaNotasFiscais} ")
             strID.AppendLine($"WHERE nrInscEstabPrest = '{Replace(DadosEvento.nInscEstabelecimento, "'", "''")}' ")
             ' Only the single tomador held in DadosEvento.CnpjPrestadorTomador is read. The
             ' prestador is the establishment in DadosEvento.nInscEstabelecimento.
             strID.AppendLine($"   AND nrInscTomador = '{Replace(DadosEvento.CnpjPrestadorTomador, "'", "''")}' ")
-            ' Only the three values above are summed. The other four columns are grouped, so one
-            ' tomador gives more than one row when its invoices differ in any of them. For
-            ' example, invoices with indObra 0 and 1 give two ideTomador rows.
-            strID.AppendLine("GROUP BY tpInscTomador, nrInscTomador, vlrTotalRetAdic, vlrTotalNRetPrinc, vlrTotalNRetAdic, indObra")
+            ' All six values above are summed and indObra takes its highest value, so each
+            ' tomador gives a single ideTomador row.
+            strID.AppendLine("GROUP BY tpInscTomador, nrInscTomador")
 
             Return destID.LoadSqlRecordset(strID.ToString, Nothing, UAUADODB.CommandTypeEnum.adCmdText)
 
