@@ -502,17 +502,16 @@ Public Class InfoTomadorServicos
             strSQL.AppendLine("" & vbTab & vbTab & "SUM(vlrTotalBaseRet) AS vlrTotalBaseRet, ")
             strSQL.AppendLine("" & vbTab & vbTab & "SUM(vlrTotalRetPrinc) AS vlrTotalRetPrinc, ")
             strSQL.AppendLine("" & vbTab & vbTab & "SUM(vlrTotalRetAdic) AS vlrTotalRetAdic, ")
-            strSQL.AppendLine("" & vbTab & vbTab & "vlrTotalNRetPrinc, ")
-            strSQL.AppendLine("" & vbTab & vbTab & "vlrTotalNRetAdic, ")
+            strSQL.AppendLine("" & vbTab & vbTab & "SUM(vlrTotalNRetPrinc) AS vlrTotalNRetPrinc, ")
+            strSQL.AppendLine("" & vbTab & vbTab & "SUM(vlrTotalNRetAdic) AS vlrTotalNRetAdic, ")
             strSQL.AppendLine("" & vbTab & vbTab & "indCPRB ")
             strSQL.AppendLine(String.Format("FROM {0}", DadosEvento.tabelaNotasFiscais))
             strSQL.AppendLine(String.Format("WHERE nrInscEstab = '{0}' ", Replace(DadosEvento.nInscEstabelecimento, "'", "''")))
             strSQL.AppendLine(String.Format("AND   cnpjPrestador = '{0}' ", Replace(DadosEvento.CnpjPrestadorTomador, "'", "''")))
-            ' vlrTotalNRetPrinc, vlrTotalNRetAdic and indCPRB are grouped, not summed. If a
-            ' provider's rows differ in any of them, the provider yields more than one row. For
-            ' example, two invoices with vlrTotalBruto 1000 and 500 and equal grouped values give
-            ' one row with 1500.
-            strSQL.AppendLine("GROUP BY cnpjPrestador, indCPRB, vlrTotalNRetPrinc, vlrTotalNRetAdic ")
+            ' indCPRB is grouped, not summed. If a provider's rows differ in it, the provider
+            ' yields more than one row. For example, two invoices with vlrTotalBruto 1000 and 500
+            ' and equal grouped values give one row with 1500.
+            strSQL.AppendLine("GROUP BY cnpjPrestador, indCPRB ")
 
             Return empresa.LoadSqlRecordset(strSQL.ToString, Nothing)
 
