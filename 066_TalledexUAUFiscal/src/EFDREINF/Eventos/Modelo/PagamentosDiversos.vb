@@ -595,7 +595,7 @@ Namespace EFDREINF.Eventos.Modelo
 
                     .DefineMetodoConsulta(strSessao, strTag, Me, "ConsultarDetalhamentoDespProcJudicialPF")
 
-                    TagIdentificacaoAdvogadoPF()
+                    TagIdentificacaoAdvogadoPFProcJud()
                 End With
 
             Catch
@@ -651,9 +651,9 @@ Namespace EFDREINF.Eventos.Modelo
 
                     .DefineMetodoConsulta(strSessao, strTag, Me, "ConsultarDetalhamentoDespProcJudicialRRA")
 
-                    ' TagIdentificacaoAdvogadoPF is also called from
-                    ' TagDetalhamentoDespProcJudicialPF. Both callers reach the same strTag and
-                    ' the same ConsultarIdentificacaoAdvogadoPF query, so any change there shows
+                    ' TagIdentificacaoAdvogadoPF registers the RRA path; the PF judicial-process
+                    ' path is registered by TagIdentificacaoAdvogadoPFProcJud. Both bind the
+                    ' same ConsultarIdentificacaoAdvogadoPF query, so any change there shows
                     ' up under both.
                     TagIdentificacaoAdvogadoPF()
 
@@ -668,6 +668,29 @@ Namespace EFDREINF.Eventos.Modelo
             Try
                 Dim strSessao As String = "ideAdvogado"
                 Dim strTag As String = "ReinfEvtPgtosDivsIdeBenefInfoPgtoIdeEstabPgtoResidBRPgtoPFInfoRRADespProcJudIdeAdvogado"
+
+                With Dicionario
+                    If Not .TagConcluida(strSessao, strTag) Then
+                        .AdicionaDicionario(strSessao, strTag, "tpInscAdvogado", "tpInscAdvogado", EnumDicionario.EnTipoColuna.SByte)
+                        .AdicionaDicionario(strSessao, strTag, "nrInscAdvogado", "nrInscAdvogado", EnumDicionario.EnTipoColuna.Texto)
+                        .AdicionaDicionario(strSessao, strTag, "vlrAdvogado", "vlrAdvogado", EnumDicionario.EnTipoColuna.Decimo)
+
+                        .TagConcluida(strSessao, strTag) = True
+                    End If
+
+                    .DefineMetodoConsulta(strSessao, strTag, Me, "ConsultarIdentificacaoAdvogadoPF")
+
+                End With
+
+            Catch
+                Throw
+            End Try
+        End Sub
+
+        Private Sub TagIdentificacaoAdvogadoPFProcJud()
+            Try
+                Dim strSessao As String = "ideAdvogado"
+                Dim strTag As String = "ReinfEvtPgtosDivsIdeBenefInfoPgtoIdeEstabPgtoResidBRPgtoPFInfoProcJudDespProcJudIdeAdvogado"
 
                 With Dicionario
                     If Not .TagConcluida(strSessao, strTag) Then
