@@ -309,6 +309,8 @@ Namespace EFDREINF.Eventos.Modelo
 
                 If EventoAlterar = EnAcaoEvento.Inclusao Then
                     tag = "ReinfEvtTabProcessoInfoProcessoInclusaoIdeProcesso"
+                ElseIf EventoAlterar = EnAcaoEvento.Alteracao Then
+                    tag = "ReinfEvtTabProcessoInfoProcessoAlteracaoIdeProcesso"
                 End If
 
                 With Dicionario
@@ -329,7 +331,7 @@ Namespace EFDREINF.Eventos.Modelo
                         .TagConcluida(noComplexo) = True
                     End If
 
-                    .DefineMetodoConsulta(noComplexo, tag, Me, "ConsultarDadosDoProcesso", New Object() {CInt(EnAcaoEvento.Inclusao)})
+                    .DefineMetodoConsulta(noComplexo, tag, Me, "ConsultarDadosDoProcesso", Nothing)
 
                     ' Both nested tags are defined after ideProcesso so that their entries hang
                     ' under it. Each gets its rows from its own query method.
@@ -412,12 +414,12 @@ Namespace EFDREINF.Eventos.Modelo
         ''' </summary>
         Public Function ConsultarInfoDadosProcJudicial(codigoProcesso As Integer) As UAUADODB.Recordset
             Dim objEmpresa As New Empresas
+            Dim sql As New System.Text.StringBuilder
 
             Try
                 sql.AppendLine("SELECT UfVara_proce as ufVara, NumCidVara_proce as codMunic , IdVara_proce as idVara, indAutoria_proce as indAutoria ")
                 sql.AppendLine("       FROM ProcessoESocial ")
-                ' Appends to the class-level builder, so the text returned is everything appended
-                ' to sql so far.
+                ' Appends to a local builder, so the text returned holds only this call's query.
                 sql.AppendLine(String.Format("WHERE CodEmp_proce = {0} ", EventoReinf.Empresa_evtr))
 
                 Return objEmpresa.LoadSqlRecordset(sql.ToString)
