@@ -28,7 +28,7 @@ Public Class REINFPendenciasExecucaoEventArgs
 
     Public ReadOnly Property Mensagem() As String
         Get
-            Return RetornaMensagem(-1)
+            Return _Mensagem
         End Get
     End Property
 
