@@ -126,9 +126,9 @@ Namespace EFDREINF.Gerenciadoras
             sql.Clear()
             sql.AppendFormat(" SELECT CAST( {0} AS INT) as tpAmb, CAST( {1} AS INT) as procEmi, CAST( '{2}' AS VARCHAR) as verProc, ", tipoAmbiente, procEmissao, Replace(verProcesso, "'", "''"))
             ' indRetif is tipoEnvio as given. nrRecibo is the quoted receipt only when tipoEnvio
-            ' is 2, otherwise SQL NULL. perApur is year and month (yyyy/MM, seven characters), so
-            ' it fits in VARCHAR(8). The slash is the current culture's date separator.
-            sql.AppendFormat(" {1} as indRetif, {2} AS nrRecibo, CONVERT(VARCHAR(8), '{0}', 121) as perApur ", Format(perApuracao, "yyyy/MM"), tipoEnvio, IIf(tipoEnvio = 2, "'" & Replace(reciboEntrega, "'", "''") & "'", "NULL"))
+            ' is 2, otherwise SQL NULL. perApur is year and month (yyyy-MM, seven characters), so
+            ' it fits in VARCHAR(8).
+            sql.AppendFormat(" {1} as indRetif, {2} AS nrRecibo, CONVERT(VARCHAR(8), '{0}', 121) as perApur ", Format(perApuracao, "yyyy-MM"), tipoEnvio, IIf(tipoEnvio = 2, "'" & Replace(reciboEntrega, "'", "''") & "'", "NULL"))
 
             Return _evento.LoadSqlRecordset(sql.ToString(), Nothing, UAUADODB.CommandTypeEnum.adCmdText)
 
