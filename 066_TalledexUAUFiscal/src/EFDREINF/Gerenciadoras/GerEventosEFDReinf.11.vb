@@ -192,6 +192,7 @@ Namespace EFDREINF.Gerenciadoras
             Dim gerMonitor As New GerMonitorEventosReinf
             Dim monitorEventos As Repositorio.EventoREINF
             Dim xmlEvento As New XmlDocument
+            Dim empresaOriginal As Short = dadosEvento.CodigoEmpresa
 
 
             Try
@@ -288,7 +289,7 @@ Namespace EFDREINF.Gerenciadoras
                             End Select
 
                             ' Taking the company from the stored event keeps each regenerated
-                            ' event on its own branch. dadosEvento keeps the last value after the
+                            ' event on its own branch. The original company is restored after the
                             ' loop.
                             dadosEvento.CodigoEmpresa = monitorEventos.Empresa_evtr
 
@@ -306,6 +307,8 @@ Namespace EFDREINF.Gerenciadoras
 
                             monitorEventos.DefaultView.MoveNext()
                         End While
+
+                        dadosEvento.CodigoEmpresa = empresaOriginal
 
                     End If
                 End If
