@@ -440,7 +440,7 @@ Public Class GerLotesReinf
                 ' Top 1 with descending order returns the highest lot number. On an empty table
                 ' the method returns a new, empty LoteEventoREINFInfo, not Nothing.
                 .Query.Top = 1
-                .Query.AddOrderBy("NumLote_lotEvt", WhereParameter.Dir.DESC)
+                .Query.AddOrderBy("NumLote_loevtr", WhereParameter.Dir.DESC)
                 .Query.Load("AND")
 
                 If LoteEventoREINFcoll.RowCount > 0 Then
