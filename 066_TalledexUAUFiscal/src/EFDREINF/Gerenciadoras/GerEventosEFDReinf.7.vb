@@ -257,7 +257,7 @@ Namespace EFDREINF.Gerenciadoras
                 strSql.AppendLine("        	AND TransfBco.EnviarSPEDReinf_tb = 1 ")
                 strSql.AppendLine("        	AND TransfBco.CodigoTnrr_tb IS NOT NULL ")
                 strSql.AppendLine(String.Format("	        AND TransfBco.Data_tb BETWEEN '{0}' AND '{1}' ", dadosEvento.DataInicioMes, dadosEvento.DataFimMes))
-                strSql.AppendLine("        	AND Estabelecimento.TipoInsc_emp = 0 ") ' Pessoa física
+                strSql.AppendLine("        	AND Beneficiario.TipoInsc_emp = 0 ") ' Pessoa física
                 ' Transfers use the literal status 5 and have no gerando branch, so both modes
                 ' apply the same filter here.
                 strSql.AppendLine("        	AND (EventoReinf.NumDocTb_evtrtb IS NULL  ")
