@@ -42,7 +42,7 @@ Namespace EFDREINF.Gerenciadoras
         Private infoOcorEvento As OcorrenciaEventoREINFInfo
 
         ''' <summary>
-        ''' Shared by all return handlers and only reset in ProcessarRetornoEvento.
+        ''' Shared by all return handlers and reset for each consulted batch and in ProcessarRetornoEvento.
         ''' ProcessarRetornoEvt, ProcessarRetornoEvtCons and both consult handlers add to whatever
         ''' count is already there and test it, so counts carry over between calls on this instance.
         ''' </summary>
@@ -479,14 +479,25 @@ Namespace EFDREINF.Gerenciadoras
                     Loop
                 End If
             Catch ex As Exception
-
+                Throw
             End Try
         End Sub
 
         Private Sub SetarCampoNullo(ByRef info As EventoREINFInfo, ByRef dados As Recordset, Coluna As String)
             Try
                 If Not IsDBNull(dados.Fields(Coluna).Value) Then
-                    info.DataEntrega_evtr = dados.Fields(Coluna).Value
+                    Select Case Coluna
+                        Case "DataRetorno_evtr"
+                            info.DataRetorno_evtr = dados.Fields(Coluna).Value
+                        Case "DataInicio_evtr"
+                            info.DataInicio_evtr = dados.Fields(Coluna).Value
+                        Case "DataTermino_evtr"
+                            info.DataTermino_evtr = dados.Fields(Coluna).Value
+                        Case "DataCadastro_evtr"
+                            info.DataCadastro_evtr = dados.Fields(Coluna).Value
+                        Case Else
+                            info.DataEntrega_evtr = dados.Fields(Coluna).Value
+                    End Select
                 Else
                     info.SetColumnNull(Coluna)
                 End If
@@ -630,11 +641,11 @@ Namespace EFDREINF.Gerenciadoras
                 eventoR1000.InfoEventoReinf.XMLEvento_evtr = eventoR1000.DocumentoXML.OuterXml.Trim
                 lote.EventosPendentes.Add(eventoR1000.InfoEventoReinf)
                 DadosBase = dados
-                EnviaLoteEFDReinf(lote, parametrosLote, EnTipoAmbiente.ProducaoRestrita, False)
+                Dim retornoLimparBase As RetornoEventosREINF = EnviaLoteEFDReinf(lote, parametrosLote, EnTipoAmbiente.ProducaoRestrita, False)
 
                 ' The check reads the instance-wide result list, so entries left by earlier calls
                 ' on this instance also prevent the reset.
-                If resultadoEnvioLotes.ListaEventosEnviados.Count = 0 Then
+                If resultadoEnvioLotes.ListaEventosEnviados.Count = 0 AndAlso retornoLimparBase.RetornoLoteEventos.retornoLoteEventosAssincrono.status.cdResposta = 1 Then
                     gerEvento.ExcluirBaseReinf(dados.CodigoEmpresaMatriz, True)
                     resultadoEnvioLotes.Mensagem = "A base da RF foi resetada."
                 End If
@@ -694,6 +705,7 @@ Namespace EFDREINF.Gerenciadoras
                                                                      _GerLoteReinf.LimparNumLoteEventoReinfPorID(IdEvento)
                                                                  End If
 
+                                                                 OcorrenciaLote = True
                                                                  resultadoEnvioLotes.ListaEventosEnviados.ForEach(Sub(item)
                                                                                                                       If item.EventosEnviados = CodEvento Then
                                                                                                                           OcorrenciaLote = False
@@ -1226,6 +1238,7 @@ Namespace EFDREINF.Gerenciadoras
                         DadosBase.XMLEventoEnviado = xmlRetornoEnvio
                         retornoXML = servicoEnvioLotes.DeserializarXMLRetornoREINF(xmlRetornoEnvio)
                         ProcessarRetorno(retornoXML, rsEventos.Fields("NumLote_loevtr").Value, dados.Usuario)
+                        ContadorEventosSucesso = 0
 
                         ' Order matters here. ProcessarRetornoEvento resets
                         ' ContadorEventosSucesso, and the two handlers after it add to that
