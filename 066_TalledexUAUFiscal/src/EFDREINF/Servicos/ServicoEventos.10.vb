@@ -45,9 +45,9 @@ Namespace EFDREINF.Servicos
             sql.AppendLine("    DataEmis_nfe, Descr_tnrr, Status_nfe, ValorTotNota_nfe, DataSaiEnt_nfe, NumNfAux_nfe,")
             sql.AppendLine("	Especie_nfe, Serie_nfe, EmpresaEscr_nfe, CodigoTtsr_nfe, NatRend, Tipo, Beneficiario, NomeBeneficiario,")
             sql.AppendLine("	Obra_nfe, Empresa_nfe, Num_nfe, CodPes_nfe, StatusParc_proc,")
-            ' Rounding to two decimals happens after summing, so rounding differences are not
+            ' Rounding to two decimals happens after aggregating, so rounding differences are not
             ' added up across rows.
-            sql.AppendLine("	ROUND(SUM(ValorPagamentoIR), 2) As ValorPagamentoIR, ROUND(SUM(ValorPagamentoPCC), 2) AS ValorPagamentoPCC,")
+            sql.AppendLine("	ROUND(SUM(ValorPagamentoIR), 2) As ValorPagamentoIR, ROUND(MAX(ValorPagamentoPCC), 2) AS ValorPagamentoPCC,")
             sql.AppendLine("	--IRRF ")
             sql.AppendLine("	SUM(CASE WHEN TipoImposto_imp = 0 THEN ISNULL(ValBaseCalculo, 0) ELSE 0 END) AS baseIRRFDoc,")
             sql.AppendLine("	SUM(CASE WHEN TipoImposto_imp = 0 THEN ISNULL(TotalImposto, 0) ELSE 0 END) AS vlrIRRFDoc,")
@@ -308,12 +308,12 @@ Namespace EFDREINF.Servicos
             sql.AppendLine("                ON NotasFiscaisEnt.Empresa_nfe = NFTotalServicoSeparado.Empresa_nfets ")
             sql.AppendLine("	            AND NotasFiscaisEnt.Num_nfe = NFTotalServicoSeparado.NumNfe_nfets")
             ' This second join to NotaFiscalEntTotalServico turns the PIS, COFINS and CSLL columns
-            ' into rows, one per tax, each carrying its own NumCimp. The GROUP BY below then
+            ' into rows, one per NumCimp, adding together taxes that share one. The GROUP BY below then
             ' splits the payment by NumCimp, which later resolves to a TipoImposto_imp. The
             ' NFTotalServicoSeparado join above still supplies the per-tax base and value columns
             ' on every one of those rows.
             sql.AppendLine("            INNER JOIN(")
-            sql.AppendLine("	                SELECT Empresa_nfets, NumNfe_nfets, SUM(ValImposto) As ValImposto, CodImposto, ValBaseCalculo, NumCimp")
+            sql.AppendLine("	                SELECT Empresa_nfets, NumNfe_nfets, SUM(ValImposto) As ValImposto, MIN(CodImposto) As CodImposto, SUM(ValBaseCalculo) As ValBaseCalculo, NumCimp")
             sql.AppendLine("                    FROM(")
             sql.AppendLine("			            SELECT Empresa_nfets, NumNfe_nfets, ValPIS_nfets As ValImposto, CodImpostoPIS_nfets As CodImposto,")
             sql.AppendLine("                            ValBaseCalculoPIS_nfets AS ValBaseCalculo, NumCimpPIS_nfets AS NumCimp")
@@ -327,7 +327,7 @@ Namespace EFDREINF.Servicos
             sql.AppendLine("                            ValBaseCalculoCSSL_nfets AS ValBaseCalculo, NumCimpCSLL_nfets AS NumCimp")
             sql.AppendLine("                        FROM NotaFiscalEntTotalServico")
             sql.AppendLine("	                ) AS NotaFiscalEntTotalServico")
-            sql.AppendLine("	                GROUP BY Empresa_nfets, NumNfe_nfets, CodImposto, ValBaseCalculo, NumCimp")
+            sql.AppendLine("	                GROUP BY Empresa_nfets, NumNfe_nfets, NumCimp")
             sql.AppendLine("            ) NotaFiscalEntTotalServico ")
             sql.AppendLine("	            ON NotasFiscaisEnt.Empresa_nfe = NotaFiscalEntTotalServico.Empresa_nfets")
             sql.AppendLine("	            AND NotasFiscaisEnt.Num_nfe = NotaFiscalEntTotalServico.NumNfe_nfets")
