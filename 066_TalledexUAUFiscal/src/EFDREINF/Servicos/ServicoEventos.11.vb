@@ -107,13 +107,13 @@ Namespace EFDREINF.Servicos
             Me.sql.AppendLine("			UNION ")
             Me.sql.AppendLine("			SELECT AcrescDesc_Proc.Empresa_acd AS EmpresaProc, AcrescDesc_Proc.Obra_acd AS ObraProc, AcrescDesc_Proc.NumProc_acd AS Processo,")
             Me.sql.AppendLine("				AcrescDesc_Proc.NumParc_acd AS ParcelaProc, DadosProcParam.NumCimp_procpar,")
-            ' Paid rows take the amount as ValorProc_Pag minus additions plus discounts. For
-            ' example, 103 paid with 5 added and 2 discounted gives 100, while an open row adds
-            ' additions and subtracts discounts from ValorParc_Proc.
-            Me.sql.AppendLine("				CASE WHEN TipoImposto_ProcPar = 0 THEN ContasPagas.ValorProc_Pag - ContasPagas.AcrescParc_Pag + ContasPagas.descParc_Pag END AS ValIRRF,")
-            Me.sql.AppendLine("				CASE WHEN TipoImposto_ProcPar = 2 THEN ContasPagas.ValorProc_Pag - ContasPagas.AcrescParc_Pag + ContasPagas.descParc_Pag END AS ValPIS, ")
-            Me.sql.AppendLine("				CASE WHEN TipoImposto_ProcPar = 3 THEN ContasPagas.ValorProc_Pag - ContasPagas.AcrescParc_Pag + ContasPagas.descParc_Pag END AS ValCOFINS,")
-            Me.sql.AppendLine("				CASE WHEN TipoImposto_ProcPar = 4 THEN ContasPagas.ValorProc_Pag - ContasPagas.AcrescParc_Pag + ContasPagas.descParc_Pag END AS ValCSLL,")
+            ' Paid rows take the amount as ValorProc_Pag, the amount actually paid, which already
+            ' includes additions and discounts. For example, 103 paid with 5 added and 2 discounted
+            ' gives 103, just as an open row adds additions and subtracts discounts from ValorParc_Proc.
+            Me.sql.AppendLine("				CASE WHEN TipoImposto_ProcPar = 0 THEN ContasPagas.ValorProc_Pag END AS ValIRRF,")
+            Me.sql.AppendLine("				CASE WHEN TipoImposto_ProcPar = 2 THEN ContasPagas.ValorProc_Pag END AS ValPIS, ")
+            Me.sql.AppendLine("				CASE WHEN TipoImposto_ProcPar = 3 THEN ContasPagas.ValorProc_Pag END AS ValCOFINS,")
+            Me.sql.AppendLine("				CASE WHEN TipoImposto_ProcPar = 4 THEN ContasPagas.ValorProc_Pag END AS ValCSLL,")
             Me.sql.AppendLine("				CASE WHEN TipoImposto_ProcPar = 0 THEN 2 END AS StatusIRRF,")
             Me.sql.AppendLine("				CASE WHEN TipoImposto_ProcPar = 2 THEN 2 END AS StatusPIS, ")
             Me.sql.AppendLine("				CASE WHEN TipoImposto_ProcPar = 3 THEN 2 END AS StatusCOFINS, ")
