@@ -140,11 +140,11 @@ Namespace EFDREINF.Servicos
                     processoAuditoria = New ProcessoAuditoria With {
                         .Empresa = CInt(Me.result.Fields("EmpresaProc").Value),
                         .Obra = CStr(Me.result.Fields("ObraProc").Value),
-                        .CNPJFornecedor = CStr(Me.result.Fields("CPFCNPJFornecedor").Value),
+                        .CNPJFornecedor = Convert.ToString(Me.result.Fields("CPFCNPJFornecedor").Value),
                         .CodigoFornecedor = CInt(Me.result.Fields("CodForn_Proc").Value),
-                        .DataPagamento = CDate(Me.result.Fields("DtPagParc_Proc").Value),
+                        .DataPagamento = If(IsDBNull(Me.result.Fields("DtPagParc_Proc").Value), Nothing, CDate(Me.result.Fields("DtPagParc_Proc").Value)),
                         .DataVencimento = CDate(Me.result.Fields("DtVencParc_Proc").Value),
-                        .NomeFornecedor = CStr(Me.result.Fields("nome_pes").Value),
+                        .NomeFornecedor = Convert.ToString(Me.result.Fields("nome_pes").Value),
                         .Parcela = CInt(Me.result.Fields("ParcelaProcVinculado").Value),
                         .Processo = CInt(Me.result.Fields("ProcessoVinculado").Value),
                         .ValorAcrescimo = CDec(Me.result.Fields("AcrescParc_Proc").Value),
@@ -180,7 +180,7 @@ Namespace EFDREINF.Servicos
 
                 If eventoREINF.RowCount = 0 Then
                     'Caso não existe quer dizer que ainda não foi enviado
-                    Return False
+                    Return True
                 End If
 
                 ' Only situations 0 and 2 return True; any other value returns False. Or evaluates
