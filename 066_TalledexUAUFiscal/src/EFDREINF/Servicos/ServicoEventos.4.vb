@@ -309,7 +309,7 @@ Namespace EFDREINF.Servicos
                 Me.sql.AppendLine("SELECT * FROM OcorrenciaEventoREINF")
                 Me.sql.AppendLine("ORDER BY Num_oevtr")
 
-                Me.result = Me.oEventoReinf.LoadSqlRecordset(Me.sql.ToString, Nothing, CommandTypeEnum.adCmdStoredProc)
+                Me.result = Me.oEventoReinf.LoadSqlRecordset(Me.sql.ToString, Nothing, CommandTypeEnum.adCmdText)
 
                 While Not result.EOF
                     listaOcorrencias.Add(New EventoOcorrencia() With {
@@ -344,7 +344,7 @@ Namespace EFDREINF.Servicos
                 Me.sql.AppendLine("SELECT * FROM OcorrenciaLoteEventoREINF")
                 Me.sql.AppendLine("ORDER BY Num_oloevtr")
 
-                Me.result = Me.oEventoReinf.LoadSqlRecordset(Me.sql.ToString, Nothing, CommandTypeEnum.adCmdStoredProc)
+                Me.result = Me.oEventoReinf.LoadSqlRecordset(Me.sql.ToString, Nothing, CommandTypeEnum.adCmdText)
 
                 While Not result.EOF
                     listaOcorrencias.Add(New EventoOcorrenciaLote() With {
