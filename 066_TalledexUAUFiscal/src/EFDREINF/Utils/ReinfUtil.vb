@@ -162,8 +162,8 @@ Namespace EFDREINF.Utils
             If Not String.IsNullOrEmpty(data) Then
                 StringData = CType(data, DateTime)
             End If
-            ' Empty input returns empty. Nothing passes the check above but throws here on Equals.
-            Return IIf(data.Equals(String.Empty), String.Empty, StringData.ToString("yyyy-MM"))
+            ' Empty input or Nothing returns empty.
+            Return IIf(String.IsNullOrEmpty(data), String.Empty, StringData.ToString("yyyy-MM"))
         End Function
 
         ''' <summary>
