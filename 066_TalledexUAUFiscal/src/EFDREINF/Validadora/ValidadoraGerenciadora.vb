@@ -249,6 +249,7 @@ Namespace EFDREINF.Validadora
                 End If
                 Return eventoValido
             Catch ex As Exception
+                UAUInfra.UAULogger.LogError(ex, "REINF")
                 eventoValido = False
                 Return eventoValido
             End Try
@@ -398,9 +399,9 @@ Namespace EFDREINF.Validadora
                 End Select
                 Return resExec
             Catch ex As Exception
-                ' On an exception, resExec is returned as it stands, so Sucesso keeps whatever
-                ' value it had when the error occurred.
+                ' On an exception, resExec is returned with Sucesso set to False.
                 UAUInfra.UAULogger.LogError(ex, "REINF")
+                resExec.Sucesso = False
                 Return resExec
             End Try
 
@@ -461,8 +462,8 @@ Namespace EFDREINF.Validadora
 
                 'os períodos informados não podem estar fechados
                 Dim ultimoEvtFechado2000 = mon.ConsultaEventoPorPeriodoStatus(dadosAux.CodigoEmpresa, 3 & "," & 1, EnEventoREINF.R2099.ToString, dadosAux.DataInicioMes, dadosAux.DataFimMes)
-                ' Closing is blocked only when the last R2099 read with 3 is newer than the last
-                ' R2098. With no R2098 on record, this block adds no restriction.
+                ' Closing is blocked when the last R2099 read with 3 is newer than the last
+                ' R2098. With no R2098 on record, any R2099 found here blocks closing.
                 If Not ultimoEvtFechado2000.BOF Then
                     dados.CodigoEvento = EnEventoREINF.R2098.ToString
                     evtRetificacao2000 = mon.ConsultaUltimoEventoCadastrado(dados, 1)
@@ -475,6 +476,9 @@ Namespace EFDREINF.Validadora
                             NotificacaoEFDReinf.onExecutarAlerta("Não será possível realizar o fechamento, já existe um evento de fechamento R-2099 para o período especificado.")
                         End If
 
+                    Else
+                        eventoValido = False
+                        NotificacaoEFDReinf.onExecutarAlerta("Não será possível realizar o fechamento, já existe um evento de fechamento R-2099 para o período especificado.")
                     End If
                 End If
 
