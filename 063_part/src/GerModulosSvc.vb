@@ -16,6 +16,9 @@ Public Class GerModulosSvc
 
     Private components As System.ComponentModel.IContainer
 
+    ' The hosts OnStart opens, closed again by OnStop.
+    Private ReadOnly hosts As New List(Of ServiceHost)
+
     Protected Overrides Sub OnStart(ByVal args() As String)
 
         Dim tempo = TimeSpan.FromMilliseconds(300000) ' esta em 5min para n cair a cada ativação
@@ -36,6 +39,7 @@ Public Class GerModulosSvc
             smb.IncludeExceptionDetailInFaults = True
         End If
         hostRegUAUComp.Open(tempo)
+        hosts.Add(hostRegUAUComp)
 
         Dim netNamedPipeBindingInfoUau As New System.ServiceModel.NetTcpBinding(SecurityMode.None)
         Dim AtualziarInfoUau As New ServiceHost(GetType(AtualizarInfoUau), New System.Uri("net.tcp://localhost:8732/GerModulosSvc/"))
@@ -49,6 +53,7 @@ Public Class GerModulosSvc
             smbUau.IncludeExceptionDetailInFaults = True
         End If
         AtualziarInfoUau.Open(tempo)
+        hosts.Add(AtualziarInfoUau)
 
         Dim netNamedPipeBindRegUAUcomp As New System.ServiceModel.NetTcpBinding(SecurityMode.None)
         Dim hostAtualizarUauWeb As New ServiceHost(GetType(AtualizarUauWeb), New System.Uri("net.tcp://localhost:8733/GerModulosSvc/"))
@@ -62,6 +67,7 @@ Public Class GerModulosSvc
             smbRegUau.IncludeExceptionDetailInFaults = True
         End If
         hostAtualizarUauWeb.Open(tempo)
+        hosts.Add(hostAtualizarUauWeb)
 
 
         'Expoe o Interface que consulta os componentes do uau depois da instalação
@@ -76,6 +82,7 @@ Public Class GerModulosSvc
             smbExecutaSetupUAU.IncludeExceptionDetailInFaults = True
         End If
         hostExecutaSetupUAU.Open(tempo)
+        hosts.Add(hostExecutaSetupUAU)
 
         'Interface para manipulação da inicialização dos serviços windows
         Dim GerServiconWind As New ServiceHost(GetType(GerenciarServicosWindows), New System.Uri("net.tcp://localhost:8735/GerModulosSvc/"))
@@ -89,8 +96,16 @@ Public Class GerModulosSvc
             smbGerServiconWind.IncludeExceptionDetailInFaults = True
         End If
         GerServiconWind.Open(tempo)
+        hosts.Add(GerServiconWind)
 
 
+    End Sub
+
+    Protected Overrides Sub OnStop()
+        For Each host As ServiceHost In hosts
+            If host.State = CommunicationState.Faulted Then host.Abort() Else host.Close()
+        Next
+        hosts.Clear()
     End Sub
 
     <System.Diagnostics.DebuggerNonUserCode()>
