@@ -14,7 +14,7 @@ Namespace UAUApi.Models.AcompanhamentosServicos
 
             [When](Function(c) Not IsNothing(c.obra),
             Sub()
-                RuleFor(Function(c) c.obra).MaximumLength(8).WithMessage("O código da obra deve ter no máximo 5 caracteres.")
+                RuleFor(Function(c) c.obra).MaximumLength(5).WithMessage("O código da obra deve ter no máximo 5 caracteres.")
             End Sub)
             [When](Function(c) Not IsNothing(c.usuario_logado),
             Sub()
