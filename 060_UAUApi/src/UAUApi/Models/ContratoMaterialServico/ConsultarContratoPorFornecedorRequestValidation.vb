@@ -9,20 +9,20 @@ Namespace UAUApi.Models.ContratoMaterialServico
 
         ''' <summary>
         ''' Only the supplier code is validated, and its two rules exclude each other through the
-        ''' null test.
+        ''' zero test.
         ''' </summary>
         Public Sub New()
 
-            ' NotEmpty sees only Nothing here, so it always fails with the missing-supplier
+            ' NotEmpty sees only zero here, so it always fails with the missing-supplier
             ' message.
-            [When](Function(c) IsNothing(c.fornecedor), Sub()
+            [When](Function(c) c.fornecedor = 0, Sub()
                                                           RuleFor(Function(c) c.fornecedor) _
                                                               .NotEmpty _
                                                               .WithMessage("O código do fornecedor deve ser informado.")
                                                       End Sub)
 
-            ' Accepts 1 and up. A value of 0 or any negative value fails.
-            [When](Function(c) Not IsNothing(c.fornecedor), Sub()
+            ' Accepts 1 and up. Any negative value fails.
+            [When](Function(c) c.fornecedor <> 0, Sub()
                                                               RuleFor(Function(c) c.fornecedor) _
                                                                   .GreaterThan(0) _
                                                                   .WithMessage("O código do fornecedor deve ser numérico e maior que zero.")

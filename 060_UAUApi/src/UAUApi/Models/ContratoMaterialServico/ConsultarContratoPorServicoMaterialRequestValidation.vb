@@ -9,19 +9,19 @@ Namespace UAUApi.Models.ContratoMaterialServico
 
         ''' <summary>
         ''' Checks the company code and the presence of the item code. The rules for each field are
-        ''' split by a null test, so only one of a field's messages can appear.
+        ''' split by a test for the missing value, so only one of a field's messages can appear.
         ''' </summary>
         Public Sub New()
 
-            ' Reached only for Nothing, so NotEmpty always fails and returns the missing-code
+            ' Reached only for zero, so NotEmpty always fails and returns the missing-code
             ' message.
-            [When](Function(c) IsNothing(c.empresa), Sub()
+            [When](Function(c) c.empresa = 0, Sub()
                                                        RuleFor(Function(c) c.empresa) _
                                                            .NotEmpty _
                                                            .WithMessage("O código da empresa deve ser informado.")
                                                    End Sub)
 
-            [When](Function(c) Not IsNothing(c.empresa), Sub()
+            [When](Function(c) c.empresa <> 0, Sub()
                                                            RuleFor(Function(c) c.empresa) _
                                                                .GreaterThan(0) _
                                                                .WithMessage("O código da empresa deve ser numérico e maior que zero.")

@@ -10,16 +10,16 @@ Namespace UAUApi.Models.ContratoMaterialServico
 
         Public Sub New()
 
-            ' This block and the next split on whether empresa is Nothing, so a request gets only
+            ' This block and the next split on whether empresa is zero, so a request gets only
             ' one of the two company messages.
-            [When](Function(c As ConsultarItensContratoEmpresaRequest) IsNothing(c.empresa), Sub()
+            [When](Function(c As ConsultarItensContratoEmpresaRequest) c.empresa = 0, Sub()
                                                                                                RuleFor(Function(c) c.empresa) _
                                                                                               .NotEmpty() _
                                                                                               .WithMessage("O código da empresa deve ser informado.")
                                                                                            End Sub)
 
-            ' A present empresa must be at least 1, so 0 or a negative code is rejected.
-            [When](Function(c As ConsultarItensContratoEmpresaRequest) Not IsNothing(c.empresa), Sub()
+            ' A nonzero empresa must be at least 1, so a negative code is rejected.
+            [When](Function(c As ConsultarItensContratoEmpresaRequest) c.empresa <> 0, Sub()
                                                                                                    RuleFor(Function(c) c.empresa) _
                                                                                                   .GreaterThan(CShort(0)) _
                                                                                                   .WithMessage("O código da empresa deve ser numérico e maior que zero.")
