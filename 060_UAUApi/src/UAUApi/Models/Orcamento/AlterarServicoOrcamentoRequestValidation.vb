@@ -27,7 +27,7 @@ Namespace UAUApi.Models.Orcamento
                 RuleFor(Function(c) c.obra).MaximumLength(5).WithMessage("O código da obra deve ter no máximo 5 caracteres.")
             End Sub)
 
-            [When](Function(c) IsNothing(c.numOrcamento) And IsNothing(c.codExternoIntegracao),
+            [When](Function(c) c.numOrcamento = 0 And IsNothing(c.codExternoIntegracao),
             Sub()
                 RuleFor(Function(c) c.numOrcamento).NotEmpty.WithMessage("O numero do orçamento deve ser informado.")
             End Sub)

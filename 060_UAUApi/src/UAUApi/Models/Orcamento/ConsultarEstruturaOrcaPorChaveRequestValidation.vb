@@ -46,7 +46,7 @@ Namespace UAUApi.Models.Orcamento
                                                     End Sub)
 
             'ValidationMessage 4: deve ser informado o número do orçamento.
-            [When](Function(c) IsNothing(c.numOrcamento), Sub()
+            [When](Function(c) c.numOrcamento = 0, Sub()
                                                             RuleFor(Function(c) c.numOrcamento). _
                                                                     NotEmpty(). _
                                                                     WithMessage("O numero do orçamento deve ser informado.")

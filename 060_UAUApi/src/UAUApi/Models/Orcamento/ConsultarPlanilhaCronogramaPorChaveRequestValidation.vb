@@ -33,8 +33,8 @@ Namespace UAUApi.Models.Orcamento
                                                         WithMessage("O código da obra deve ter no máximo 5 caracteres.")
                                                     End Sub)
 
-            ' The message appears only when the number is Nothing. Any supplied value passes here.
-            [When](Function(c) IsNothing(c.numOrcamento), Sub()
+            ' The message appears only when the number is 0, as an omitted one binds.
+            [When](Function(c) c.numOrcamento = 0, Sub()
                                                             RuleFor(Function(c) c.numOrcamento).
                                                             NotEmpty().
                                                             WithMessage("O número do orçamento deve ser informado.")

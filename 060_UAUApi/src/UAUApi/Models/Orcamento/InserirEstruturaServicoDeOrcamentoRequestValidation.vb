@@ -30,9 +30,9 @@ Namespace UAUApi.Models.Orcamento
                                                            End Sub)
 
 
-            ' Same pattern for numOrcamento, item and servico: only null is rejected, and any
-            ' non-null value passes unchecked.
-            Me.When(Function(c) IsNothing(c.numOrcamento), Sub()
+            ' Same pattern for item and servico: only null is rejected, and any non-null value
+            ' passes unchecked. numOrcamento is an Integer, so an omitted one is 0.
+            Me.When(Function(c) c.numOrcamento = 0, Sub()
                                                                Me.RuleFor(Function(c) c.numOrcamento).NotEmpty().WithMessage("O número do orçamento deve ser informado.")
                                                            End Sub)
 

@@ -15,7 +15,7 @@ Public Class InserirServicoOrcamentoRequestValidation
         [When](Function(c) Not IsNothing(c.obra),
              Function() RuleFor(Function(c) c.obra).MaximumLength(5).WithMessage("O código da obra deve ter no máximo 5 caracteres."))
 
-        [When](Function(c) IsNothing(c.numOrcamento),
+        [When](Function(c) c.numOrcamento = 0,
              Function() RuleFor(Function(c) c.numOrcamento).NotEmpty().WithMessage("O numero do orçamento deve ser informado."))
 
         [When](Function(c) IsNothing(c.item),

@@ -44,7 +44,7 @@ Namespace UAUApi.Models.Orcamento
                                                         WithMessage("O código da obra deve ter no máximo 5 caracteres.")
                                                     End Sub)
 
-            [When](Function(c) IsNothing(c.numOrcamento), Sub()
+            [When](Function(c) c.numOrcamento = 0, Sub()
                                                             RuleFor(Function(c) c.numOrcamento).
                                                             NotEmpty().
                                                             WithMessage("O número do orçamento deve ser informado.")
