@@ -40,7 +40,7 @@ Namespace UAUApi.Models.Pessoas
             RuleFor(Function(x) x.agencia) _
                 .Cascade(CascadeMode.StopOnFirstFailure) _
                 .NotEmpty().WithMessage("A agência é obrigatória.") _
-                .GreaterThan(0).WithMessage("A agência deve ser numérico e maior que zero.") _
+                .Must(Function(a) a.Replace("-", "").All(Function(ch) Char.IsDigit(ch)) AndAlso a.Replace("-", "").Trim("0"c).Length > 0).WithMessage("A agência deve ser numérico e maior que zero.") _
                 .MaximumLength(10).WithMessage("A agência deve possuir no máximo 10 caracteres.")
         End Sub
     End Class
