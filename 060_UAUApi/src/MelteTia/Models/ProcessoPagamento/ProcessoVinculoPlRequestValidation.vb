@@ -31,7 +31,6 @@ Namespace UAUApi.Models.ProcessoPagamento
                 NotEmpty.WithMessage("O campo Quantidade para processo vinculado não pode estar em branco.").
                 GreaterThan(0).WithMessage("O campo Quantidade para processo vinculado deve ser maior que 0.")
             RuleFor(Function(x) x.Preco).NotNull.WithMessage("O campo Preco para processo vinculado não pode estar vazio.").
-                NotEmpty.WithMessage("O campo Preco para processo vinculado não pode estar em branco.").
                 GreaterThanOrEqualTo(0).WithMessage("O campo Preco para processo vinculado deve ser maior ou igual a  0.")
 
         End Sub
