@@ -24,9 +24,9 @@ Public Class DemonstrativoCorrecaoRequestValidation
 
         Me.When(Function(c) IsNothing(c.venda), Sub() RuleFor(Function(c) c.venda).NotEmpty.WithMessage("O número da venda deve ser informado."))
 
-        Me.When(Function(c) IsNothing(c.dataCalculo), Sub() RuleFor(Function(c) c.dataCalculo).NotEmpty.WithMessage("A data de cálculo deve ser informada."))
+        Me.When(Function(c) c.dataCalculo = Date.MinValue, Sub() RuleFor(Function(c) c.dataCalculo).NotEmpty.WithMessage("A data de cálculo deve ser informada."))
 
-        Me.When(Function(c) IsNothing(c.dataCorrecao), Sub() RuleFor(Function(c) c.dataCorrecao).NotEmpty.WithMessage("A data de correção deve ser informada."))
+        Me.When(Function(c) c.dataCorrecao = Date.MinValue, Sub() RuleFor(Function(c) c.dataCorrecao).NotEmpty.WithMessage("A data de correção deve ser informada."))
 
         Me.When(Function(c) IsNothing(c.valorAntecipado), Sub() RuleFor(Function(c) c.valorAntecipado).NotEmpty.WithMessage("Deve ser informado se irá ou não calcular com antecipação."))
 
