@@ -285,8 +285,8 @@ Namespace CTe.DestinatarioCTe
 
                 ' Validação dos schemas
                 If MensagensValidacaoSchemasValue <> "" Then
-                    MensagensString.AppendFormat(MensagensValidacaoSchemasValue)
-                    MensagensString.Append("-"c, "" & ControlChars.NewLine & "")
+                    MensagensString.Append(MensagensValidacaoSchemasValue)
+                    MensagensString.Append("-"c, 100).Append(vbCrLf)
                 End If
 
                 If retEventoValue IsNot Nothing Then

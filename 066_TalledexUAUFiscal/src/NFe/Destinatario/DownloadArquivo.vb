@@ -180,8 +180,8 @@ Namespace NFe.Destinatario
                 End If
 
                 If MensagensValidacaoSchemasValue <> "" Then
-                    TextoMensagens.AppendFormat(MensagensValidacaoSchemasValue)
-                    TextoMensagens.Append("-", Chr(13) & Chr(10))
+                    TextoMensagens.Append(MensagensValidacaoSchemasValue)
+                    TextoMensagens.Append("-"c, 100).Append(vbCrLf)
                 End If
 
                 If Not RetDistDFeInt Is Nothing Then

@@ -247,7 +247,7 @@ Namespace NFe.Destinatario
           End If
 
           If MensagensValidacaoSchemasValue <> "" Then
-            rstRetorno.AppendFormat(MensagensValidacaoSchemasValue)
+            rstRetorno.Append(MensagensValidacaoSchemasValue)
             ' A 100-dash line separates the schema errors from the authority's reply.
             rstRetorno.Append("-"c, 100).Append(vbNewLine)
           End If
