@@ -67,8 +67,7 @@ Public Class CmdRegistrarActiveX
                 ' in order.
                 oProcess.WaitForExit()
 
-                ' Exit codes other than 0, 3 and 5 are passed over, and the loop continues with
-                ' the next file.
+                ' Any exit code other than 0 stops the loop with an error.
                 Select Case oProcess.ExitCode
                     Case 0
                         strmensagem = "Executou com sucesso!"
@@ -77,6 +76,8 @@ Public Class CmdRegistrarActiveX
                     Case 5
                         ' Executar turns this exception into a permission error message.
                         Throw New UnauthorizedAccessException("Não tem permissão!")
+                    Case Else
+                        Throw New Exception("Falha no registro do componente " + vetARquivos(i).Nome + ", código " + oProcess.ExitCode.ToString() + ".")
                 End Select
                 End Using
             Next
