@@ -37,6 +37,7 @@ Public Class AtualizarInfoUau
 
     Public Function IniciarAtualizacao(Parametros As String) As String Implements IAtualizarInfoUau.IniciarAtualizacao
         Try
+            destinoArquivo = Nothing
             Dim lcopia As CmdCopiarArquivos
             Dim listAmbiente() As String
 
@@ -77,6 +78,7 @@ Public Class AtualizarInfoUau
                 '-------------------------------------------
                 acaoDetalhe = New AcaoDetalhes(TipoAcaoNoficada.ErroOcorrido, "Comando na lista de parâmetros não compatível com essa classe.")
                 GravarLogEventos(acaoDetalhe)
+                Throw New Exception(acaoDetalhe.Descricao)
             End If
 
             '-------------------------------------------
@@ -130,7 +132,7 @@ Public Class AtualizarInfoUau
                 acaoDetalhe = New AcaoDetalhes(TipoAcaoNoficada.AcaoExecutada, "Erro ao copiar o arquivo do atualizador " & nomeArquivo)
                 Me.GravarLogEventos(acaoDetalhe)
 
-                Return String.Empty
+                Throw New Exception(acaoDetalhe.Descricao)
             End If
             ' Prepara o detalhe da ação
             acaoDetalhe = New AcaoDetalhes(TipoAcaoNoficada.AcaoExecutada, "Atualizador " & nomeArquivo & " copiado com sucesso.")
@@ -149,7 +151,7 @@ Public Class AtualizarInfoUau
                                                "Não foi possível renomear o arquivo " & destinoArquivo.TrimEnd("\") & "\temp\\InfoUau.uau para InfoUau.exe")
                 Me.GravarLogEventos(acaoDetalhe)
 
-                Return String.Empty
+                Throw New Exception(acaoDetalhe.Descricao)
             End If
             'Prepara o detalhe da ação
             acaoDetalhe = New AcaoDetalhes(TipoAcaoNoficada.AcaoExecutada,
@@ -168,7 +170,7 @@ Public Class AtualizarInfoUau
                 acaoDetalhe = New AcaoDetalhes(TipoAcaoNoficada.AcaoExecutada,
                                                "Erro ao extrair os arquivos do atualizador " & ARQUIVO_INFOUAU)
                 Me.GravarLogEventos(acaoDetalhe)
-                Return String.Empty
+                Throw New Exception(acaoDetalhe.Descricao)
             End If
             'Prepara o detalhe da ação
             acaoDetalhe = New AcaoDetalhes(TipoAcaoNoficada.AcaoExecutada,
@@ -188,7 +190,7 @@ Public Class AtualizarInfoUau
                                                "Erro ao copiar os arquivos da pasta " & destinoArquivo.TrimEnd("\") & "\temp\ para a pasta " & destinoArquivo)
                 Me.GravarLogEventos(acaoDetalhe)
 
-                Return String.Empty
+                Throw New Exception(acaoDetalhe.Descricao)
             End If
             'Prepara o detalhe da ação
             acaoDetalhe = New AcaoDetalhes(TipoAcaoNoficada.AcaoExecutada,
@@ -252,6 +254,16 @@ Public Class AtualizarInfoUau
 
     Private Sub RollbackAtualizacaoInfoUau(destino As String)
         Try
+            ' With no destination read yet nothing was changed: the service stopped before is only
+            ' started again.
+            If destino Is Nothing Then
+                If servicos.VerificarServicoExiste(SERVICOINFOUAU) AndAlso Not servicos.IniciarServico(SERVICOINFOUAU) Then
+                    acaoDetalhe = New AcaoDetalhes(TipoAcaoNoficada.ErroOcorrido, "Erro ao iniciar o serviço do InfoUau.")
+                    GravarLogEventos(acaoDetalhe)
+                End If
+                GerModulosSvc.resultadoAtualizacao = "Ocorreu erro ao atualizar o InfoUau, verifique o log de eventos do Windows para mais detalhes."
+                Exit Sub
+            End If
             Dim origem As String = destino.TrimEnd("\") & "\bkp\"
 
             '-------------------------------------------------
