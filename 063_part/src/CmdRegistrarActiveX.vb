@@ -78,6 +78,9 @@ Public Class CmdRegistrarActiveX
                     Case 5
                         OnExecutarAcao(String.Format("Erro no registro componente {0} , erro {1}", reader.Nome, MyProcess.ExitCode))
                         Throw New UnauthorizedAccessException("Não tem permissão!")
+                    Case Else
+                        OnExecutarAcao(String.Format("Erro no registro componente {0} , erro {1}", reader.Nome, MyProcess.ExitCode))
+                        Throw New Exception("Falha no registro do componente " & reader.Nome & ", código " & MyProcess.ExitCode & ".")
                 End Select
             Catch ex As Exception
                 msgErro = msgErro & "Falha tentando registrar arquivo " & reader.Nome & ex.Message
