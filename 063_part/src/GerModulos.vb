@@ -8,8 +8,10 @@ Public Class GerModulos
         Try
             ' GetProcessById throws ArgumentException when no process has that id, which counts as
             ' already closed.
-            Dim processo As Process = Process.GetProcessById(Id)
-            processo.Kill()
+            Using processo As Process = Process.GetProcessById(Id)
+                processo.Kill()
+                processo.WaitForExit()
+            End Using
         Catch ex As ArgumentException
             'Processo já foi fechado. Sucesso
             Return True
@@ -18,8 +20,9 @@ Public Class GerModulos
         End Try
 
         For contadorTentativas As Int16 = 0 To 3
-            If FecharProcesso(Id) Then Exit For
+            If FecharProcesso(Id) Then Return True
         Next contadorTentativas
+        Return False
 
     End Function
 
@@ -90,7 +93,7 @@ Public Class GerModulos
                 Dim NomeArquivo As String = ""
                 If strParam.StartsWith("F", True, Nothing) Then
                     'Captura dados do DLL
-                    Versao = strParam.Substring(strParam.IndexOf("-V") + 2).Trim
+                    If strParam.IndexOf("-V") >= 0 Then Versao = strParam.Substring(strParam.IndexOf("-V") + 2).Trim
                     NomeArquivo = strParam.Substring(1).Trim
                     ' A "-V" at position 0 is not cut from the name.
                     If NomeArquivo.IndexOf("-V") > 0 Then
