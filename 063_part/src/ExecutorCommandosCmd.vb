@@ -85,7 +85,7 @@ Public Class CmdTypeLibery
                 End If
             Next
         Catch ex As Exception
-
+            Throw
         End Try
     End Sub
 
