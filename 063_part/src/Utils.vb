@@ -274,7 +274,7 @@ Public Class Utils
                     TextoIdentador = TextoIdentador + "     "
 
                 Case opcaoIdentacao.FecharGrupo
-                    If TextoIdentador.Length > 5 Then
+                    If TextoIdentador.Length >= 5 Then
                         TextoIdentador = TextoIdentador.Substring(0, TextoIdentador.Length - 5)
                     End If
 
