@@ -108,7 +108,7 @@ Namespace NFe.Classes
         ''' </summary>
         Public Sub New()
             MyBase.New()
-            Me.loteDistDFeIntField = New retDistDFeIntLoteDistDFeInt
+            Me.loteDistDFeInt = New retDistDFeIntLoteDistDFeInt
         End Sub
 
         Public Property tpAmb() As TAmb
