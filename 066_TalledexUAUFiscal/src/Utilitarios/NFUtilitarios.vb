@@ -711,9 +711,10 @@ Public Class NFUtilitarios
         Try
 
             Dim StreamMemory As New System.IO.MemoryStream(value)
-            Dim gzip As New System.IO.Compression.GZipStream(StreamMemory, System.IO.Compression.CompressionMode.Decompress, True)
             Dim StreamSaida As New System.IO.MemoryStream()
-            gzip.CopyTo(StreamSaida)
+            Using gzip As New System.IO.Compression.GZipStream(StreamMemory, System.IO.Compression.CompressionMode.Decompress, True)
+                gzip.CopyTo(StreamSaida)
+            End Using
 
             Dim bytes() As Byte = StreamSaida.ToArray()
             If bytes.Length = 0 Then

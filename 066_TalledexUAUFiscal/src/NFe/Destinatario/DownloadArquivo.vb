@@ -238,7 +238,7 @@ Namespace NFe.Destinatario
                 Dim inStream As New System.IO.MemoryStream(value)
                 Dim outStream As New System.IO.MemoryStream()
                 ' The final True leaves inStream open when the GZipStream is disposed.
-                Dim z As New System.IO.Compression.GZipStream(inStream, System.IO.Compression.CompressionMode.Decompress, True)
+                Using z As New System.IO.Compression.GZipStream(inStream, System.IO.Compression.CompressionMode.Decompress, True)
 
                 Const bufferSize As Integer = 4096 + 1
                 Dim buffer(bufferSize - 1) As Byte
@@ -250,6 +250,7 @@ Namespace NFe.Destinatario
                     If size = 0 Then Exit While
                     outStream.Write(buffer, 0, size)
                 End While
+                End Using
 
                 ' GetBuffer returns the whole internal array, which can be longer than the bytes
                 ' written. The unused tail decodes as NUL characters, which NFEXmlString strips.
