@@ -54,7 +54,7 @@ Public Class ItensNotaFiscalEntInfoExt
                                                                             Or System.Reflection.BindingFlags.NonPublic))
         If fi.FieldType.Name = "Int64" Then
 
-            fi.SetValue(Me, Int64.Parse(Nothing))
+            fi.SetValue(Me, CLng(Nothing))
         Else
             fi.SetValue(Me, Nothing)
         End If

@@ -118,7 +118,7 @@ Public Class ItensNotaFiscalEntProdutoInfoExt
                                                                             Or System.Reflection.BindingFlags.NonPublic))
         If fi.FieldType.Name = "Int64" Then
 
-            fi.SetValue(Me, Int64.Parse(Nothing))
+            fi.SetValue(Me, CLng(Nothing))
         Else
             ' For a value-type field, passing Nothing stores that type's default value.
             fi.SetValue(Me, Nothing)

@@ -58,7 +58,7 @@ Public Class ItensNotaFiscalInfoExt
 
             ' A name with no matching field leaves fi as Nothing, so this line throws
             ' NullReferenceException.
-            fi.SetValue(Me, Int64.Parse(Nothing))
+            fi.SetValue(Me, CLng(Nothing))
         Else
             ' On a value-type field, reflection stores the type's default (0 or False) rather
             ' than a null.

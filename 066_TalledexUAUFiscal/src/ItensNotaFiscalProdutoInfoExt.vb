@@ -99,7 +99,7 @@ Public Class ItensNotaFiscalProdutoInfoExt
 
         If fi.FieldType.Name = "Int64" Then
 
-            fi.SetValue(Me, Int64.Parse(Nothing))
+            fi.SetValue(Me, CLng(Nothing))
         Else
             ' Reflection turns Nothing into the default value for value-type fields, so a
             ' Decimal field becomes 0 rather than empty.

@@ -59,7 +59,7 @@ Public Class NotaFiscalEnderecoInfoExt
 
         If fi.FieldType.Name = "Int64" Then
 
-            fi.SetValue(Me, Int64.Parse(Nothing))
+            fi.SetValue(Me, CLng(Nothing))
         Else
             fi.SetValue(Me, Nothing)
         End If

@@ -47,7 +47,7 @@ Public Class NotaFiscalEntObsLancInfoExt
 
         If fi.FieldType.Name = "Int64" Then
 
-            fi.SetValue(Me, Int64.Parse(Nothing))
+            fi.SetValue(Me, CLng(Nothing))
         Else
             fi.SetValue(Me, Nothing)
         End If

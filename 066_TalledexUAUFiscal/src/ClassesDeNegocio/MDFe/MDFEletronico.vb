@@ -1140,7 +1140,7 @@ Public Class MDFEletronico
     Public Sub SetColumnNullBase(columnName As String)
         Dim field As FieldInfo = [GetType]().BaseType.GetField("_" + columnName, BindingFlags.Instance Or BindingFlags.NonPublic)
         If field.FieldType.Name = "Int64" Then
-            field.SetValue(Me, Int64.Parse(Nothing))
+            field.SetValue(Me, CLng(Nothing))
         Else
             field.SetValue(Me, Nothing)
         End If

@@ -244,7 +244,7 @@ Public Class ItensNotasFiscaisEntServico
         _Columns = MyBase.GetType().BaseType().GetField("_" & columnName, System.Reflection.BindingFlags.NonPublic Or System.Reflection.BindingFlags.Instance)
 
         If _Columns.FieldType.Name = ("Int64") Then
-            _Columns.SetValue(Me, Int64.Parse(vbNullString))
+            _Columns.SetValue(Me, CLng(Nothing))
         Else
             _Columns.SetValue(Me, Nothing)
         End If

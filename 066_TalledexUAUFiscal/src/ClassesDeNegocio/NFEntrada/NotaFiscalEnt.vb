@@ -1263,7 +1263,7 @@ Namespace ClassesDeNegocio.NFEntrada
             fieldInfo = Me.[GetType]().BaseType.GetField("_" & columnName, BindingFlags.Instance Or BindingFlags.NonPublic)
 
             If fieldInfo.FieldType.Name = "Int64" Then
-                fieldInfo.SetValue(Me, Int64.Parse(Nothing))
+                fieldInfo.SetValue(Me, CLng(Nothing))
             Else
                 fieldInfo.SetValue(Me, Nothing)
             End If

@@ -546,7 +546,7 @@ Namespace ClassesDeNegocio.NFSaida
             Dim FieldInfo = Me.GetType().BaseType.GetField("_" + columnName, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic)
 
             If FieldInfo.FieldType.Name = "Int64" Then
-                FieldInfo.SetValue(Me, Int64.Parse(Nothing))
+                FieldInfo.SetValue(Me, CLng(Nothing))
             Else
                 FieldInfo.SetValue(Me, Nothing)
             End If
