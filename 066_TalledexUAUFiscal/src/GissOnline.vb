@@ -38,8 +38,9 @@ Public Class GissOnline
     ''' </summary>
     Public Overrides ReadOnly Property getNomeArquivo() As String
         Get
-            Dim mes = Date.Now.ToString("MM")
-            Dim ano = Date.Now.ToString("yyyy")
+            Dim agora = Date.Now
+            Dim mes = agora.ToString("MM")
+            Dim ano = agora.ToString("yyyy")
 
             Return $"{mes}{ano}_NFTS.dat"
         End Get
