@@ -35,6 +35,9 @@ Namespace EFDREINF.Comunicacao.v1_2_0.EnvioLote
         Public Property evento As ReinfLoteEventos
         <XmlIgnore()>
         Public Property eventosSpecified As Boolean = True
+        Public Function ShouldSerializeevento() As Boolean
+            Return eventosSpecified
+        End Function
 
         <XmlAttribute>
         Public Property grupo As Integer
