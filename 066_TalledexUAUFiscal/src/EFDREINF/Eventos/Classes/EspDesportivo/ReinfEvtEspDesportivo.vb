@@ -67,6 +67,7 @@ Namespace EFDREINF.Eventos.Classes.EspDesportivo
                 _ideContriSpecified = value
             End Set
         End Property
+        <System.Xml.Serialization.XmlAttributeAttribute()>
         Public Property id() As String
             Get
                 Return _id

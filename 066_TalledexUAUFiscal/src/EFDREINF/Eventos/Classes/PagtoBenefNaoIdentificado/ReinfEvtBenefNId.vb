@@ -108,6 +108,7 @@ Namespace EFDREINF.Eventos.Classes.PagtoBenefNaoIdentificado
         ''' id is also gated by idSpecified, so an id string that is set is not written unless that
         ''' flag is True.
         ''' </summary>
+        <System.Xml.Serialization.XmlAttributeAttribute()>  _
         Public Property id() As String
             Get
                 Return Me._id

@@ -44,6 +44,7 @@ Namespace EFDREINF.Eventos.Classes.RecursoRecebidoAssociacao
         <XmlIgnore()>
         Public Property ideContriSpecified As Boolean
 
+        <XmlAttribute()>
         Public Property id As String
 
         <XmlIgnore()>

@@ -74,6 +74,7 @@ Namespace EFDREINF.Eventos.Classes.v1_03_02.RecursoRepassadoAssociacao
             End Set
         End Property
 
+        <System.Xml.Serialization.XmlAttributeAttribute()>
         Public Property id As String
             Get
                 Return Me._id

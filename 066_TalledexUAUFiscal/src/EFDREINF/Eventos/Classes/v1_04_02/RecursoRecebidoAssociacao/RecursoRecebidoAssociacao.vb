@@ -102,9 +102,10 @@ Namespace EFDREINF.Eventos.Classes.v1_04_02.RecursoRecebidoAssociacao
         End Property
 
         ''' <summary>
-        ''' With no attribute mapping, id is written as a child element rather than an attribute,
-        ''' and only when idSpecified is True.
+        ''' Written as an attribute of the event, not a child element, and only when idSpecified is
+        ''' True.
         ''' </summary>
+        <System.Xml.Serialization.XmlAttributeAttribute()>
         Public Property id() As String
             Get
                 Return Me.idField

@@ -108,9 +108,9 @@ Namespace EFDREINF.Eventos.Classes.v1_04_02.RecursoRepassadoAssociacao
         End Property
 
         ''' <summary>
-        ''' This has no XmlAttribute marker, so it is serialized as a child element named id, not as
-        ''' an attribute of evtAssocDespRep.
+        ''' Serialized as the id attribute of evtAssocDespRep, not as a child element.
         ''' </summary>
+        <System.Xml.Serialization.XmlAttributeAttribute()> _
         Public Property id() As String
             Get
                 Return Me._id

@@ -150,10 +150,11 @@ Namespace EFDREINF.Eventos.Classes.v1_05_01.RecursoRecebidoAssociacao
         ''' <summary>
         ''' Identificador de mensagem.
         ''' </summary>
+        <XmlAttributeAttribute()>
         Public Property id() As String
             Get
-                ' Without an XmlAttribute marker, id serializes as a child element named id rather
-                ' than an attribute, and only while idSpecified is True.
+                ' id serializes as the id attribute of the event, and only while idSpecified is
+                ' True.
                 Return Me._id
             End Get
             Set
