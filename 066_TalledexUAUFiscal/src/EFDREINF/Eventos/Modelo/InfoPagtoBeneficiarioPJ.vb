@@ -213,8 +213,8 @@ Namespace EFDREINF.Eventos.Modelo
 #Region "Tag IdeEvento"
 
         ''' <summary>
-        ''' Registers the ideEvento columns. Unlike the other groups, its query is bound inside the
-        ''' TagConcluida check, so it is bound only on the first call for this dictionary and key.
+        ''' Registers the ideEvento columns. The query is bound outside the TagConcluida check, so
+        ''' each call binds the current event's values.
         ''' </summary>
         Public Sub PreencheTagEvtRetPJIdeEvento(ByVal evento As EventoREINFInfo, ByRef dicionarioEvento As DicionarioEFDReinf)
             Dim tag As String
@@ -241,10 +241,10 @@ Namespace EFDREINF.Eventos.Modelo
                         .AdicionaFormatoItemTag(tag, tagKey, "perApur", Nothing, GetType(ReinfUtil), "FormataDataPadraoREINF")
 
                         .TagConcluida(tag, tagKey) = True
-
-                        .DefineMetodoConsulta(tag, tagKey, consultas, "ConsultarInfoEventoRecibo", evento.TipoAmbiente_evtr, evento.ProcEmissao_evtr,
-                                          evento.VerProcEmissao_evtr, evento.DataInicio_evtr, evento.TipoEnvio_evtr, evento.ReciboEntrega_evtr)
                     End If
+
+                    .DefineMetodoConsulta(tag, tagKey, consultas, "ConsultarInfoEventoRecibo", evento.TipoAmbiente_evtr, evento.ProcEmissao_evtr,
+                                          evento.VerProcEmissao_evtr, evento.DataInicio_evtr, evento.TipoEnvio_evtr, evento.ReciboEntrega_evtr)
 
                 End With
 
