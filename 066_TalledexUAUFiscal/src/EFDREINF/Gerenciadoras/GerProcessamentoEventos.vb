@@ -42,9 +42,9 @@ Namespace EFDREINF.Gerenciadoras
         Private infoOcorEvento As OcorrenciaEventoREINFInfo
 
         ''' <summary>
-        ''' Shared by all return handlers and reset for each consulted batch and in ProcessarRetornoEvento.
-        ''' ProcessarRetornoEvt, ProcessarRetornoEvtCons and both consult handlers add to whatever
-        ''' count is already there and test it, so counts carry over between calls on this instance.
+        ''' Shared by all return handlers and reset for each consulted batch or closing and in
+        ''' ProcessarRetornoEvento. Within one batch, ProcessarRetornoEvt and ProcessarRetornoEvtCons
+        ''' add to the count ProcessarRetornoEvento left and test it.
         ''' </summary>
         Private ContadorEventosSucesso As Integer = 0
         Private GerMonitoreventos As GerMonitorEventosReinf
@@ -1006,8 +1006,8 @@ Namespace EFDREINF.Gerenciadoras
                     End If
                 End With
 
-                ' The test reads the instance-wide counter, so a success counted earlier on this
-                ' instance also leads to writing the R9011 record.
+                ' The caller resets the counter before each consult, so only this closing's success
+                ' leads to writing the R9011 record.
                 If ContadorEventosSucesso = 0 Then
                 Else
                     DadosR2099.CodigoEmpresa = EventoR2099.Fields("Empresa_evtr").Value
@@ -1303,6 +1303,7 @@ Namespace EFDREINF.Gerenciadoras
                         DadosBase = dados
                         DadosBase.XMLEventoEnviado = xmlRetornoEnvio
                         ProcessarRetorno(retornoXML, rsEventos.Fields("NumLote_loevtr").Value, dados.Usuario)
+                        ContadorEventosSucesso = 0
 
                         If retornoXML.RetornoTotalizadorContribuinte.Count > 0 Then
                             ProcessarRetornoConsulta(retornoXML, rsEventos, xmlRetornoEnvio)
@@ -1320,6 +1321,7 @@ Namespace EFDREINF.Gerenciadoras
                                 DadosBase = dados
                                 DadosBase.XMLEventoEnviado = xmlRetornoEnvioR2099
                                 ProcessarRetorno(retornoXML, rsR2099.Fields("NumLote_loevtr").Value, dados.Usuario)
+                                ContadorEventosSucesso = 0
 
                                 If retornoXML.RetornoEventoCons.Count > 0 Then
                                     ProcessarRetornoConsultaCons(retornoXML, rsR2099, xmlRetornoEnvioR2099)
