@@ -37,7 +37,7 @@ Namespace Eventos.BaseEvents
 #Region "Propriedades"
         Public Overridable ReadOnly Property Mensagem() As String
             Get
-                Return RetornaMensagem()
+                Return _Mensagem
             End Get
         End Property
 
