@@ -120,6 +120,10 @@ Namespace Global.Talledex.UAU.Fiscal.EFDREINF.Comunicacao.v2_1_2.EnvioLote
 			End Set
 		End Property
 
+		Public Function ShouldSerializeevento() As Boolean
+			Return Me._eventosSpecified
+		End Function
+
 		''' <summary>
 		''' Written as an attribute of the element, not as a child, so element Order rules do not
 		''' apply to it.
