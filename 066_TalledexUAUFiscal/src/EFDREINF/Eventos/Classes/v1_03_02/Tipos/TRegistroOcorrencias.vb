@@ -21,8 +21,8 @@ Namespace EFDREINF.Eventos.Classes.v1_03_02.Tipos
         Private _dscRespSpecified As Boolean
 
         ''' <summary>
-        ''' Every flag starts False, so localErroAviso, codResp and dscResp stay out of the XML
-        ''' until their flag is set True alongside the value.
+        ''' Every flag starts False, so tpOcorr, localErroAviso, codResp and dscResp stay out of the
+        ''' XML until their flag is set True alongside the value.
         ''' </summary>
         Public Sub New()
             Me.tipoSpecified = False
@@ -33,8 +33,7 @@ Namespace EFDREINF.Eventos.Classes.v1_03_02.Tipos
 
         ''' <summary>
         ''' Held as text but written with the schema type integer, so the string may contain only an
-        ''' integer literal. No member named tpOcorrSpecified exists, so no flag gates this element:
-        ''' it is written whenever tpOcorr is not Nothing.
+        ''' integer literal. tpOcorrSpecified, which shares tipoSpecified's field, gates this element.
         ''' </summary>
         <System.Xml.Serialization.XmlElementAttribute(DataType:="integer")> _
         Public Property tpOcorr() As String
@@ -48,6 +47,16 @@ Namespace EFDREINF.Eventos.Classes.v1_03_02.Tipos
 
         <System.Xml.Serialization.XmlIgnoreAttribute()> _
         Public Property tipoSpecified() As Boolean
+            Get
+                Return Me._tipoSpecified
+            End Get
+            Set(ByVal value As Boolean)
+                Me._tipoSpecified = value
+            End Set
+        End Property
+
+        <System.Xml.Serialization.XmlIgnoreAttribute()> _
+        Public Property tpOcorrSpecified() As Boolean
             Get
                 Return Me._tipoSpecified
             End Get
