@@ -36,8 +36,8 @@ Namespace UAUApi.Models.ListaPrecoReferencia
             [When](Function(c) IsNothing(c.DataTermino), Sub()
                                                            RuleFor(Function(x) x.DataTermino).Cascade(CascadeMode.StopOnFirstFailure).Must(Function(x) IsDate(x)).WithMessage("Data termino deve ser uma data válida.")
                                                        End Sub)
-            ' Runs only when Contato is Nothing, which makes the field required.
-            [When](Function(c) IsNothing(c.Contato), Sub()
+            ' Runs only when Contato is Nothing or empty, which makes the field required.
+            [When](Function(c) String.IsNullOrEmpty(c.Contato), Sub()
                                                        RuleFor(Function(c) c.Contato).NotEmpty().WithMessage("O campo contato não pode ficar vazio.")
                                                    End Sub)
         End Sub

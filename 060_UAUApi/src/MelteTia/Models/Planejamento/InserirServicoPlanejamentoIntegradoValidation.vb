@@ -24,10 +24,10 @@ Namespace UAUApi.Models.Planejamento
 
                                                        End Sub)
 
-            ' The presence rule and the length rule for a field have opposite conditions. Each
-            ' field therefore reports at most one message: a Nothing value gets "must be informed"
-            ' and never the length message.
-            [When](Function(c) IsNothing(c.Obra), Sub()
+            ' The presence rule runs for a Nothing or empty value, and the length rule, which an
+            ' empty value passes, for any other. Each field therefore reports at most one message:
+            ' a Nothing or empty value gets "must be informed" and never the length message.
+            [When](Function(c) String.IsNullOrEmpty(c.Obra), Sub()
                                                     RuleFor(Function(c) c.Obra).NotEmpty _
                                                         .WithMessage("O codigo da obra deve ser informado.")
 
@@ -41,7 +41,7 @@ Namespace UAUApi.Models.Planejamento
 
                                                     End Sub)
 
-            [When](Function(c) IsNothing(c.Produto), Sub()
+            [When](Function(c) String.IsNullOrEmpty(c.Produto), Sub()
                                                        RuleFor(Function(c) c.Produto).NotEmpty _
                                                            .WithMessage("O código do produto deve ser informado.")
 
@@ -53,7 +53,7 @@ Namespace UAUApi.Models.Planejamento
 
                                                        End Sub)
 
-            [When](Function(c) IsNothing(c.Contrato), Sub()
+            [When](Function(c) String.IsNullOrEmpty(c.Contrato), Sub()
                                                         RuleFor(Function(c) c.Contrato).NotEmpty() _
                                                             .WithMessage("O código do contrato deve ser informado.")
 
@@ -65,7 +65,7 @@ Namespace UAUApi.Models.Planejamento
 
                                                         End Sub)
 
-            [When](Function(c) IsNothing(c.Item), Sub()
+            [When](Function(c) String.IsNullOrEmpty(c.Item), Sub()
                                                     RuleFor(Function(c) c.Item).NotEmpty() _
                                                         .WithMessage("O código do item deve ser informado.")
 
@@ -77,7 +77,7 @@ Namespace UAUApi.Models.Planejamento
 
                                                     End Sub)
 
-            [When](Function(c) IsNothing(c.Servico), Sub()
+            [When](Function(c) String.IsNullOrEmpty(c.Servico), Sub()
                                                        RuleFor(Function(c) c.Servico).NotEmpty() _
                                                            .WithMessage("O codigo do serviço deve ser informado.")
 
@@ -91,13 +91,13 @@ Namespace UAUApi.Models.Planejamento
 
             ' Unlike the other codes, the cost type gets only a presence check and has no length
             ' rule.
-            [When](Function(c) IsNothing(c.TipoDeCusto), Sub()
+            [When](Function(c) String.IsNullOrEmpty(c.TipoDeCusto), Sub()
                                                            RuleFor(Function(c) c.TipoDeCusto).NotEmpty() _
                                                                .WithMessage("O tipo de custo deve ser informado. D - Direto; I - Indireto.")
 
                                                        End Sub)
 
-            [When](Function(c) IsNothing(c.Usuario), Sub()
+            [When](Function(c) String.IsNullOrEmpty(c.Usuario), Sub()
                                                        RuleFor(Function(c) c.Usuario).NotEmpty() _
                                                            .WithMessage("O código do usuário deve ser informado.")
 
@@ -111,7 +111,7 @@ Namespace UAUApi.Models.Planejamento
 
                                                        End Sub)
 
-            [When](Function(c) IsNothing(c.CodigoExterno), Sub()
+            [When](Function(c) String.IsNullOrEmpty(c.CodigoExterno), Sub()
                                                              RuleFor(Function(c) c.CodigoExterno).NotEmpty() _
                                                                  .WithMessage("O código externo deve ser informado.")
 

@@ -15,7 +15,7 @@ Namespace UAUApi.Models.Orcamento
                                                        End Sub)
             ' The project code is the only required key. A missing company or budget number
             ' passes.
-            [When](Function(c) IsNothing(c.obra), Sub()
+            [When](Function(c) String.IsNullOrEmpty(c.obra), Sub()
                                                     RuleFor(Function(c) c.obra).NotEmpty().WithMessage("O código da obra deve ser informado.")
                                                 End Sub)
             [When](Function(c) Not IsNothing(c.obra), Sub()

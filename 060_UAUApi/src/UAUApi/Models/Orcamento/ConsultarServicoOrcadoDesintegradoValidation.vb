@@ -15,9 +15,8 @@ Namespace UAUApi.Models.Orcamento
                                                                   Me.RuleFor(Function(c) c.empresa).GreaterThan(CShort(0)).WithMessage("O código da empresa é inválido.")
                                                               End Sub)
 
-            ' Only a null obra is rejected here. An empty string still passes the length rule
-            ' below.
-            Me.When(Function(c) IsNothing(c.obra), Sub()
+            ' A null or empty obra is rejected here.
+            Me.When(Function(c) String.IsNullOrEmpty(c.obra), Sub()
                                                        Me.RuleFor(Function(c) c.obra).NotEmpty().WithMessage($"O código da obra deve ser informado.")
 
                                                    End Sub)

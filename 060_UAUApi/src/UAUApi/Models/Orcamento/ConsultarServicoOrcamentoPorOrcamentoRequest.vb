@@ -19,7 +19,7 @@ Public Class ConsultarServicoOrcamentoPorOrcamentoRequestValidation : Inherits A
                 RuleFor(Function(c) c.empresa).GreaterThan(0s).WithMessage("O código da empresa é inválido.")
             End Sub)
 
-        [When](Function(c) IsNothing(c.obra),
+        [When](Function(c) String.IsNullOrEmpty(c.obra),
             Sub()
                 RuleFor(Function(c) c.obra).NotEmpty().WithMessage("O código da obra deve ser informado.")
 

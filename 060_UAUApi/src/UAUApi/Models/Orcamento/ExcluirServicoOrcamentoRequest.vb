@@ -28,7 +28,7 @@ Public Class ExcluirServicoOrcamentoRequestValidation : Inherits AbstractValidat
 
                  End Sub)
 
-        [When](Function(c) IsNothing(c.obra) And IsNothing(c.codExternoIntegracao),
+        [When](Function(c) String.IsNullOrEmpty(c.obra) And IsNothing(c.codExternoIntegracao),
              Sub()
                  RuleFor(Function(c) c.obra).NotEmpty().WithMessage("O código da obra deve ser informado.")
 
@@ -47,13 +47,13 @@ Public Class ExcluirServicoOrcamentoRequestValidation : Inherits AbstractValidat
 
              End Sub)
 
-        [When](Function(c) IsNothing(c.item) And IsNothing(c.codExternoIntegracao),
+        [When](Function(c) String.IsNullOrEmpty(c.item) And IsNothing(c.codExternoIntegracao),
              Sub()
                  RuleFor(Function(c) c.item).NotEmpty().WithMessage("O código do item deve ser informado.")
 
              End Sub)
 
-        [When](Function(c) IsNothing(c.servico) And IsNothing(c.codExternoIntegracao),
+        [When](Function(c) String.IsNullOrEmpty(c.servico) And IsNothing(c.codExternoIntegracao),
              Sub()
                  RuleFor(Function(c) c.servico).NotEmpty().WithMessage("O código do serviço/item deve ser informado.")
 

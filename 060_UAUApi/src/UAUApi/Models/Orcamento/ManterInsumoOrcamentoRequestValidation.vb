@@ -27,15 +27,15 @@ Namespace UAUApi.Models.Orcamento
             [When](Function(c) Not IsNothing(c.orcamento), Sub()
                                                              RuleFor(Function(c) c.orcamento).GreaterThan(0).WithMessage("O número do orçamento deve ser informado.")
                                                          End Sub)
-            ' Composition, item and user are only checked for being missing. Any supplied value
-            ' passes.
-            [When](Function(c) IsNothing(c.composicao), Sub()
+            ' Composition, item and user are only checked for being missing or empty. Any other
+            ' value passes.
+            [When](Function(c) String.IsNullOrEmpty(c.composicao), Sub()
                                                           RuleFor(Function(c) c.composicao).NotEmpty().WithMessage("O código da composição deve ser informado.")
                                                       End Sub)
-            [When](Function(c) IsNothing(c.insumo), Sub()
+            [When](Function(c) String.IsNullOrEmpty(c.insumo), Sub()
                                                       RuleFor(Function(c) c.insumo).NotEmpty().WithMessage("O código do insumo deve ser informado.")
                                                   End Sub)
-            [When](Function(c) IsNothing(c.usuario), Sub()
+            [When](Function(c) String.IsNullOrEmpty(c.usuario), Sub()
                                                        RuleFor(Function(c) c.usuario).NotEmpty().WithMessage("O usuário logado deve ser informado.")
                                                    End Sub)
             ' Quantity and price are optional. A supplied 0 passes and -1 fails. The 0R literal

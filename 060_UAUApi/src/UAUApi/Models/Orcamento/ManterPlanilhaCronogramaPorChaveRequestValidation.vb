@@ -28,9 +28,8 @@ Namespace UAUApi.Models.Orcamento
                                                        End Sub)
 
 
-            ' Only Nothing triggers this rule. An empty string skips it and also passes the
-            ' 5-character limit below.
-            [When](Function(c) IsNothing(c.obra), Sub()
+            ' Nothing or an empty string triggers this rule.
+            [When](Function(c) String.IsNullOrEmpty(c.obra), Sub()
                                                     RuleFor(Function(c) c.obra).
                                                     NotEmpty().
                                                     WithMessage("O código da obra deve ser informado.")
@@ -50,13 +49,13 @@ Namespace UAUApi.Models.Orcamento
                                                             WithMessage("O número do orçamento deve ser informado.")
                                                         End Sub)
 
-            [When](Function(c) IsNothing(c.item), Sub()
+            [When](Function(c) String.IsNullOrEmpty(c.item), Sub()
                                                     RuleFor(Function(c) c.item).
                                                     NotEmpty().
                                                     WithMessage("O código do item deve ser informado.")
                                                 End Sub)
 
-            [When](Function(c) IsNothing(c.servico), Sub()
+            [When](Function(c) String.IsNullOrEmpty(c.servico), Sub()
                                                        RuleFor(Function(c) c.servico).
                                                        NotEmpty().
                                                        WithMessage("O código do serviço/item deve ser informado.")

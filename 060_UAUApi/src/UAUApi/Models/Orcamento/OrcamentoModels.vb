@@ -24,11 +24,11 @@ Namespace UAUApi.Models.Orcamento
             Me.When(Function(c) Not IsNothing(c.empresa), Function() Me.RuleFor(Function(c) c.empresa).GreaterThan(0).WithMessage("O código da empresa é inválido."))
             ' A missing obra fails here. A given one is held to at most 5 characters by the next
             ' rule.
-            Me.When(Function(c) IsNothing(c.obra), Function() Me.RuleFor(Function(c) c.obra).NotEmpty.WithMessage("O código da obra deve ser informado."))
+            Me.When(Function(c) String.IsNullOrEmpty(c.obra), Function() Me.RuleFor(Function(c) c.obra).NotEmpty.WithMessage("O código da obra deve ser informado."))
             Me.When(Function(c) Not IsNothing(c.obra), Function() Me.RuleFor(Function(c) c.obra).MaximumLength(5).WithMessage("O código da obra deve ter no máximo 5 caracteres."))
             Me.When(Function(c) c.numOrcamento = 0, Function() Me.RuleFor(Function(c) c.numOrcamento).NotEmpty.WithMessage("O número do orçamento deve ser informado."))
-            Me.When(Function(c) IsNothing(c.item), Function() Me.RuleFor(Function(c) c.item).NotEmpty.WithMessage("O código do item deve ser informado."))
-            Me.When(Function(c) IsNothing(c.servico), Function() Me.RuleFor(Function(c) c.servico).NotEmpty.WithMessage("O código do serviço/item deve ser informado."))
+            Me.When(Function(c) String.IsNullOrEmpty(c.item), Function() Me.RuleFor(Function(c) c.item).NotEmpty.WithMessage("O código do item deve ser informado."))
+            Me.When(Function(c) String.IsNullOrEmpty(c.servico), Function() Me.RuleFor(Function(c) c.servico).NotEmpty.WithMessage("O código do serviço/item deve ser informado."))
 
         End Sub
 

@@ -33,8 +33,8 @@ Namespace UAUApi.Models.Planejamento
 #Region "Validations"
 
     ''' <summary>
-    ''' Each string field has a required rule under IsNothing and a length rule under Not IsNothing.
-    ''' These conditions exclude each other, so each field reports at most one message.
+    ''' Each string field has a required rule for a null or empty value and a length rule under Not
+    ''' IsNothing. An empty value passes the length rule, so each field reports at most one message.
     ''' </summary>
     Public Class AtualizarServicoPlanejamentoValidation
         Inherits AbstractValidator(Of AtualizarServicoPlanejamento)
@@ -54,7 +54,7 @@ Namespace UAUApi.Models.Planejamento
 
             ' Rules run in the order declared, so messages come out field by field: Empresa, Obra,
             ' Produto, Contrato, Item, Servico, Usuario.
-            [When](Function(c) IsNothing(c.Obra),
+            [When](Function(c) String.IsNullOrEmpty(c.Obra),
                  Sub()
 
                      RuleFor(Function(c) c.Obra) _
@@ -74,7 +74,7 @@ Namespace UAUApi.Models.Planejamento
 
                  End Sub)
 
-            [When](Function(c) IsNothing(c.Produto),
+            [When](Function(c) String.IsNullOrEmpty(c.Produto),
                  Sub()
 
                      RuleFor(Function(c) c.Produto) _
@@ -94,7 +94,7 @@ Namespace UAUApi.Models.Planejamento
 
                  End Sub)
 
-            [When](Function(c) IsNothing(c.Contrato),
+            [When](Function(c) String.IsNullOrEmpty(c.Contrato),
                  Sub()
 
                      RuleFor(Function(c) c.Contrato) _
@@ -112,7 +112,7 @@ Namespace UAUApi.Models.Planejamento
 
                  End Sub)
 
-            [When](Function(c) IsNothing(c.Item),
+            [When](Function(c) String.IsNullOrEmpty(c.Item),
                  Sub()
 
                      RuleFor(Function(c) c.Item) _
@@ -130,7 +130,7 @@ Namespace UAUApi.Models.Planejamento
 
                  End Sub)
 
-            [When](Function(c) IsNothing(c.Servico),
+            [When](Function(c) String.IsNullOrEmpty(c.Servico),
                  Sub()
 
                      RuleFor(Function(c) c.Servico) _
@@ -149,7 +149,7 @@ Namespace UAUApi.Models.Planejamento
                  End Sub)
 
 
-            [When](Function(c) IsNothing(c.Usuario),
+            [When](Function(c) String.IsNullOrEmpty(c.Usuario),
                  Sub()
 
                      RuleFor(Function(c) c.Usuario) _

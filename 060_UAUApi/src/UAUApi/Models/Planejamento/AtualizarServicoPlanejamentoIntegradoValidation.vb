@@ -12,10 +12,10 @@ Public Class AtualizarServicoPlanejamentoIntegradoValidation
     Sub New()
 
         'Validação do campo CodigoExterno quando nulo
-        [When](Function(c) IsNothing(c.CodigoExterno),
+        [When](Function(c) String.IsNullOrEmpty(c.CodigoExterno),
         Sub()
-            ' CodigoExterno is always Nothing inside this branch, so NotEmpty always fails. It
-            ' serves only to return the required message.
+            ' CodigoExterno is always Nothing or empty inside this branch, so NotEmpty always
+            ' fails. It serves only to return the required message.
             RuleFor(Function(c) c.CodigoExterno) _
             .NotEmpty() _
             .WithMessage("O código externo deve ser informado.")
@@ -30,10 +30,9 @@ Public Class AtualizarServicoPlanejamentoIntegradoValidation
         End Sub)
 
         'validação do campo 'usuario'
-        [When](Function(c) IsNothing(c.Usuario),
+        [When](Function(c) String.IsNullOrEmpty(c.Usuario),
         Sub()
-            ' Only a null Usuario is rejected. An empty string passes, and its length is never
-            ' checked.
+            ' A null or empty Usuario is rejected. Its length is never checked.
             RuleFor(Function(c) c.Usuario) _
             .NotEmpty() _
             .WithMessage("O código do usuário deve ser informado.")

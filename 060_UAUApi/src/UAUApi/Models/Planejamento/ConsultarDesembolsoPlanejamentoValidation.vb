@@ -17,9 +17,8 @@ Namespace UAUApi.Models.Planejamento
                                                            RuleFor(Function(c) c.Empresa).GreaterThan(0).WithMessage("O código da empresa é inválido.")
                                                        End Sub)
 
-            ' NotEmpty runs only when Obra is Nothing, so an empty string skips it and then passes
-            ' the 5-character limit below.
-            Me.When(Function(c) IsNothing(c.Obra), Sub()
+            ' NotEmpty runs when Obra is Nothing or empty.
+            Me.When(Function(c) String.IsNullOrEmpty(c.Obra), Sub()
                                                 RuleFor(Function(c) c.Obra).NotEmpty.WithMessage("O codigo da obra deve ser informado.")
 
                                             End Sub)
@@ -47,7 +46,7 @@ Namespace UAUApi.Models.Planejamento
                                                            RuleFor(Function(c) c.Empresa).GreaterThan(0).WithMessage("O código da empresa é inválido.")
                                                        End Sub)
 
-            Me.When(Function(c) IsNothing(c.Obra), Sub()
+            Me.When(Function(c) String.IsNullOrEmpty(c.Obra), Sub()
                                                 RuleFor(Function(c) c.Obra).NotEmpty.WithMessage("O codigo da obra deve ser informado.")
 
                                             End Sub)

@@ -16,10 +16,9 @@ Namespace UAUApi.Models.Planejamento
 
                                                        End Sub)
 
-            ' Each required code is checked in two When blocks. This one runs only when the value
-            ' is Nothing, so NotEmpty reports it as missing. An empty string is not Nothing, so it
-            ' skips this check and meets only the length rule below, which it passes.
-            [When](Function(c) IsNothing(c.Obra), Sub()
+            ' Each required code is checked in two When blocks. This one runs when the value is
+            ' Nothing or empty, so NotEmpty reports it as missing.
+            [When](Function(c) String.IsNullOrEmpty(c.Obra), Sub()
                                                     RuleFor(Function(c) c.Obra).NotEmpty().WithMessage("O codigo da obra deve ser informado.")
                                                 End Sub)
 
@@ -29,7 +28,7 @@ Namespace UAUApi.Models.Planejamento
                                                         RuleFor(Function(c) c.Obra).MaximumLength(5).WithMessage("O código da obra deve ter no máximo 5 caracteres.")
                                                     End Sub)
 
-            [When](Function(c) IsNothing(c.Produto), Sub()
+            [When](Function(c) String.IsNullOrEmpty(c.Produto), Sub()
                                                        RuleFor(Function(c) c.Produto).NotEmpty().WithMessage("O código do produto deve ser informado.")
                                                    End Sub)
 
@@ -37,7 +36,7 @@ Namespace UAUApi.Models.Planejamento
                                                            RuleFor(Function(c) c.Produto).MaximumLength(10).WithMessage("O código do produto deve ter no máximo 10 caracteres.")
                                                        End Sub)
 
-            [When](Function(c) IsNothing(c.Contrato), Sub()
+            [When](Function(c) String.IsNullOrEmpty(c.Contrato), Sub()
                                                         RuleFor(Function(c) c.Contrato).NotEmpty().WithMessage("O código do contrato deve ser informado.")
                                                     End Sub)
 
@@ -45,7 +44,7 @@ Namespace UAUApi.Models.Planejamento
                                                             RuleFor(Function(c) c.Contrato).MaximumLength(10).WithMessage("O código do contrato deve ter no máximo 10 caracteres.")
                                                         End Sub)
 
-            [When](Function(c) IsNothing(c.Item), Sub()
+            [When](Function(c) String.IsNullOrEmpty(c.Item), Sub()
                                                     RuleFor(Function(c) c.Item).NotEmpty().WithMessage("O código do item deve ser informado.")
                                                 End Sub)
 
@@ -53,7 +52,7 @@ Namespace UAUApi.Models.Planejamento
                                                         RuleFor(Function(c) c.Item).MaximumLength(50).WithMessage("O código do item deve ter no máximo 50 caracteres.")
                                                     End Sub)
 
-            [When](Function(c) IsNothing(c.Servico), Sub()
+            [When](Function(c) String.IsNullOrEmpty(c.Servico), Sub()
                                                        RuleFor(Function(c) c.Servico).NotEmpty().WithMessage("O codigo do serviço deve ser informado.")
                                                    End Sub)
 
@@ -61,7 +60,7 @@ Namespace UAUApi.Models.Planejamento
                                                            RuleFor(Function(c) c.Servico).MaximumLength(10).WithMessage("O código do serviço deve ter no máximo 10 caracteres.")
                                                        End Sub)
 
-            [When](Function(c) IsNothing(c.Sequencia), Sub()
+            [When](Function(c) String.IsNullOrEmpty(c.Sequencia), Sub()
                                                          RuleFor(Function(c) c.Sequencia).NotEmpty().WithMessage("O codigo da sequência deve ser informado.")
                                                      End Sub)
 

@@ -2,8 +2,8 @@ Imports FluentValidation
 
 Namespace UAUApi.Models.Planejamento
     ''' <summary>
-    ''' Each code field gets a pair of When blocks. NotEmpty runs only when the field is Nothing,
-    ''' and MaximumLength runs only when it is not.
+    ''' Each code field gets a pair of When blocks. NotEmpty runs only when the field is Nothing or
+    ''' empty, and MaximumLength runs only when it is not Nothing.
     ''' </summary>
     Public Class InserirServicoPlanejamentoValidation
         Inherits AbstractValidator(Of InserirServicoPlanejamento)
@@ -16,9 +16,8 @@ Namespace UAUApi.Models.Planejamento
                                                            RuleFor(Function(c) c.Empresa).GreaterThan(0). _
                             WithMessage("O código da empresa é inválido.")
                                                        End Sub)
-            ' An empty string is not Nothing, so it skips this rule and passes the length check
-            ' below. Only a null Obra gets this message.
-            [When](Function(c) IsNothing(c.Obra), Sub()
+            ' A null or empty Obra gets this message.
+            [When](Function(c) String.IsNullOrEmpty(c.Obra), Sub()
                                                     RuleFor(Function(c) c.Obra). _
                             NotEmpty.WithMessage("O codigo da obra deve ser informado.")
                                                 End Sub)
@@ -26,43 +25,43 @@ Namespace UAUApi.Models.Planejamento
                                                         ' For example, "12345" passes and "123456" fails.
                                                         RuleFor(Function(c) c.Obra).MaximumLength(5).WithMessage("O código da obra deve ter no máximo 5 caracteres.")
                                                     End Sub)
-            [When](Function(c) IsNothing(c.Produto), Sub()
+            [When](Function(c) String.IsNullOrEmpty(c.Produto), Sub()
                                                        RuleFor(Function(c) c.Produto). _
                             NotEmpty.WithMessage("O código do produto deve ser informado.")
                                                    End Sub)
             [When](Function(c) Not IsNothing(c.Produto), Sub()
                                                            RuleFor(Function(c) c.Produto).MaximumLength(10).WithMessage("O código do produto deve ter no máximo 5 caracteres.")
                                                        End Sub)
-            [When](Function(c) IsNothing(c.Contrato), Sub()
+            [When](Function(c) String.IsNullOrEmpty(c.Contrato), Sub()
                                                         RuleFor(Function(c) c.Contrato). _
                             NotEmpty.WithMessage("O código do contrato deve ser informado.")
                                                     End Sub)
             [When](Function(c) Not IsNothing(c.Contrato), Sub()
                                                             RuleFor(Function(c) c.Contrato).MaximumLength(10).WithMessage("O código do contrato deve ter no máximo 5 caracteres.")
                                                         End Sub)
-            [When](Function(c) IsNothing(c.Item), Sub()
+            [When](Function(c) String.IsNullOrEmpty(c.Item), Sub()
                                                     RuleFor(Function(c) c.Item). _
                             NotEmpty.WithMessage("O código do item deve ser informado.")
                                                 End Sub)
             [When](Function(c) Not IsNothing(c.Item), Sub()
                                                         RuleFor(Function(c) c.Item).MaximumLength(50).WithMessage("O código do item deve ter no máximo 5 caracteres.")
                                                     End Sub)
-            [When](Function(c) IsNothing(c.Servico), Sub()
+            [When](Function(c) String.IsNullOrEmpty(c.Servico), Sub()
                                                        RuleFor(Function(c) c.Servico). _
                             NotEmpty.WithMessage("O codigo do serviço deve ser informado.")
                                                    End Sub)
             [When](Function(c) Not IsNothing(c.Servico), Sub()
                                                            RuleFor(Function(c) c.Servico).MaximumLength(10).WithMessage("O código do serviço deve ter no máximo 5 caracteres.")
                                                        End Sub)
-            ' TipoDeCusto only has a null check, with no length or value rule, so any non-null
-            ' value passes.
-            [When](Function(c) IsNothing(c.TipoDeCusto), Sub()
+            ' TipoDeCusto only has a null-or-empty check, with no length or value rule, so any
+            ' other value passes.
+            [When](Function(c) String.IsNullOrEmpty(c.TipoDeCusto), Sub()
                                                            RuleFor(Function(c) c.TipoDeCusto). _
                             NotEmpty.WithMessage("O tipo de custo deve ser informado. D - Direto; I - Indireto.")
                                                        End Sub)
 
             ' Usuario has no length limit here, unlike the other code fields.
-            [When](Function(c) IsNothing(c.Usuario), Sub()
+            [When](Function(c) String.IsNullOrEmpty(c.Usuario), Sub()
                                                        RuleFor(Function(c) c.Usuario). _
                             NotEmpty.WithMessage("O código do usuário deve ser informado.")
                                                    End Sub)

@@ -4,9 +4,9 @@ Namespace UAUApi.Models.Venda
         Inherits AbstractValidator(Of CampanhaDescontoDisponivelRequest)
 
         ''' <summary>
-        ''' Each field's rules are split by When on IsNothing, so a missing value reports only its
-        ''' "must be informed" message and a present value only its range or length check, never
-        ''' both.
+        ''' Each field's rules are split by When on IsNothing (or empty, for the site code), so a
+        ''' missing value reports only its "must be informed" message and a present value only its range
+        ''' or length check, never both.
         ''' </summary>
         Public Sub New()
 
@@ -18,7 +18,7 @@ Namespace UAUApi.Models.Venda
 
             End Sub)
 
-            [When](Function(c) IsNothing(c.codigoObra),
+            [When](Function(c) String.IsNullOrEmpty(c.codigoObra),
             Sub()
                 RuleFor(Function(c) c.codigoObra).NotEmpty().WithMessage("As informações da obra devem ser informadas.")
 

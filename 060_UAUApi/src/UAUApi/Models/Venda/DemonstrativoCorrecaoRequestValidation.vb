@@ -7,20 +7,20 @@ Namespace UAUApi.Models.Venda
 
 ''' <summary>
 ''' Each field gets either a required check or a range check, depending on whether it arrived as
-''' Nothing.
+''' Nothing (or empty, for the texts).
 ''' </summary>
 Public Class DemonstrativoCorrecaoRequestValidation
     Inherits AbstractValidator(Of DemonstrativoCorrecaoRequest)
 
     Public Sub New()
 
-        ' These NotEmpty rules fire only when the field is Nothing, so each yields just the "must
-        ' be informed" message for a missing field.
+        ' These NotEmpty rules fire only when the field is Nothing (or empty, for the texts), so
+        ' each yields just the "must be informed" message for a missing field.
         Me.When(Function(c) IsNothing(c.empresa), Sub()
 
                                                       RuleFor(Function(c) c.empresa).NotEmpty.WithMessage("O codigo da empresa deve ser informado.")
                                                   End Sub)
-        Me.When(Function(c) IsNothing(c.obra), Sub() RuleFor(Function(c) c.obra).NotEmpty.WithMessage("O código da obra deve ser informado."))
+        Me.When(Function(c) String.IsNullOrEmpty(c.obra), Sub() RuleFor(Function(c) c.obra).NotEmpty.WithMessage("O código da obra deve ser informado."))
 
         Me.When(Function(c) IsNothing(c.venda), Sub() RuleFor(Function(c) c.venda).NotEmpty.WithMessage("O número da venda deve ser informado."))
 
@@ -34,7 +34,7 @@ Public Class DemonstrativoCorrecaoRequestValidation
 
         Me.When(Function(c) IsNothing(c.numeroParcelaGeral), Sub() RuleFor(Function(c) c.numeroParcelaGeral).NotEmpty.WithMessage("O número geral da parcela deve ser informado."))
 
-        Me.When(Function(c) IsNothing(c.tipoParcela), Sub() RuleFor(Function(c) c.tipoParcela).NotEmpty.WithMessage("O tipo da parcela deve ser informado."))
+        Me.When(Function(c) String.IsNullOrEmpty(c.tipoParcela), Sub() RuleFor(Function(c) c.tipoParcela).NotEmpty.WithMessage("O tipo da parcela deve ser informado."))
 
         ' The range rules below run only for present fields, so one field never gets both a
         ' missing message and a range message.

@@ -2,14 +2,14 @@ Imports FluentValidation
 
 Namespace UAUApi.Models.Venda
 ''' <summary>
-''' Each field yields at most one message: the required message when null, otherwise its range or
-''' length rule.
+''' Each field yields at most one message: the required message when null (or empty, for the
+''' site code), otherwise its range or length rule.
 ''' </summary>
 Public Class EvolucaoContratoVendaRequestValidarion
     Inherits AbstractValidator(Of EvolucaoContratoVendaRequest)
     Public Sub New()
         [When](Function(c) IsNothing(c.codigoEmpresa), Sub() RuleFor(Function(c) c.codigoEmpresa).NotEmpty.WithMessage("O codigo da empresa deve ser informado."))
-        [When](Function(c) IsNothing(c.codigoObra), Sub() RuleFor(Function(c) c.codigoObra).NotEmpty.WithMessage("O codigo da obra deve ser informado."))
+        [When](Function(c) String.IsNullOrEmpty(c.codigoObra), Sub() RuleFor(Function(c) c.codigoObra).NotEmpty.WithMessage("O codigo da obra deve ser informado."))
         [When](Function(c) IsNothing(c.numeroVenda), Sub() RuleFor(Function(c) c.numeroVenda).NotEmpty.WithMessage("O numero da venda deve ser informado."))
 
         ' Zero and negative values fail.

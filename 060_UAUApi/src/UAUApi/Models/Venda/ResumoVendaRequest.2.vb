@@ -15,7 +15,7 @@ Namespace UAUApi.Models.Venda
                 RuleFor(Function(c) c.codigoEmpresa).NotEmpty().WithMessage("O codigo da empresa deve ser informado.")
             End Sub)
 
-            [When](Function(c) IsNothing(c.codigoObra),
+            [When](Function(c) String.IsNullOrEmpty(c.codigoObra),
             Sub()
                 RuleFor(Function(c) c.codigoObra).NotEmpty().WithMessage("O codigo da obra deve ser informado.")
             End Sub)
