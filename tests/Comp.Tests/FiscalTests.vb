@@ -2,7 +2,8 @@
 ' (Importacao.ArquivosImportacao.LancFiscal_XSD) before it reads it. A product line of an incoming
 ' invoice (066 ItensNotasFiscaisEntProduto.Validar) or of an outgoing one (ItensNotasFiscaisProduto.Validar)
 ' with an ICMS base must carry an ICMS rate. A note added to an electronic invoice (066 GerNotaFiscal) goes
-' below the one it already holds.
+' below the one it already holds. A refused service line keeps the invoice refused when a valid line follows it;
+' dropping an incoming invoice's other obligations keeps its observations; a CT-e event is written with its detail.
 Imports System.Xml
 Imports Talledex.UAU.Fiscal
 
@@ -84,5 +85,55 @@ Public Class FiscalTests
         Call New GerNotaFiscal().AtualizarObservacaoServicoNfe(24600, 24600, "Segunda", TipoNotaFiscais.Saida)
 
         Assert.Equal("Primeira" & vbNewLine & vbNewLine & "Segunda", CStr(_banco.Consultar("SELECT ObsNFe_nfe FROM NotaFiscalElet WHERE Empresa_nfe = 24600 AND NumNf_nfe = 24600")))
+    End Sub
+
+    ''' <summary>
+    ''' Validating the service lines of an outgoing invoice (066 ItensNotaFiscalServico.Validar): the first line
+    ''' has no quantity and the second is valid; the first line's message stays and the invoice is refused.
+    ''' </summary>
+    <Fact>
+    Public Sub ItemDeServicoSemQuantidadeContinuaRecusadoComOutroItemValidoDepois()
+        Dim nota As New ClassesDeNegocio.NFSaida.NotaFiscalSaida
+        nota.xw.Especie_nf = "RC"
+        Dim semQtde As New ClassesDeNegocio.NFSaida.ItensNotaFiscalServico With {
+            .NumServ_inf = "S1", .Qtde_inf = 0, .ValUnit_inf = 10, .ValTotServ_inf = 10, .Tipo_inf = "S"}
+        Dim valido As New ClassesDeNegocio.NFSaida.ItensNotaFiscalServico With {
+            .NumServ_inf = "S2", .Qtde_inf = 1, .ValUnit_inf = 10, .ValTotServ_inf = 10, .Tipo_inf = "S"}
+
+        Dim resultado = semQtde.Validar(nota, New List(Of ClassesDeNegocio.NFSaida.ItensNotaFiscalServico) From {semQtde, valido}, "GO", "GO")
+
+        Assert.False(resultado.Sucesso)
+        Assert.Contains("A quantidade deve ser informada para o serviço S1", resultado.Mensagem)
+    End Sub
+
+    ''' <summary>
+    ''' Dropping the other obligations of an incoming invoice (066 DTONotaFiscalEntrada.DeletarOutraObrigacao)
+    ''' keeps its observation entries.
+    ''' </summary>
+    <Fact>
+    Public Sub ExcluirOutrasObrigacoesMantemAsObservacoesDaNotaDeEntrada()
+        Dim dto As New DTONotaFiscalEntrada
+        dto.AddObsLancFiscal(New NotaFiscalEntObsLancInfoExt With {.NumNfe_nfeol = 7})
+        dto.AddOutraObrigacao(1, 7, 1, 1, "RJ010001", "", 0, 0, 0, 0)
+
+        dto.DeletarOutraObrigacao()
+
+        Assert.Single(dto.ListaObsLanc)
+        Assert.Empty(dto.ListaObsLanc(0).OutrasObrigacoes)
+    End Sub
+
+    ''' <summary>
+    ''' A CT-e event (066 TEventoCTe, which EventoArquivoCte sends to the tax authority) is written with its detEvento
+    ''' element.
+    ''' </summary>
+    <Fact>
+    Public Sub EventoDoCTeEscreveODetalhe()
+        Dim evento As New CTe.Classes.Serializar.TEventoCTe With {.infEventoSpecified = True}
+        evento.infEvento.detEventoSpecified = True
+        Dim texto As New IO.StringWriter
+
+        Call New Serialization.XmlSerializer(GetType(CTe.Classes.Serializar.TEventoCTe)).Serialize(texto, evento)
+
+        Assert.Contains("detEvento", texto.ToString())
     End Sub
 End Class
