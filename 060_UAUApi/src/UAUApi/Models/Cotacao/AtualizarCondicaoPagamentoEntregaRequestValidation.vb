@@ -71,17 +71,14 @@ Namespace UAUApi.Models.Cotacao
             ' This Unless tests for a nonzero general number, not a positive one, so a negative
             ' general number also skips this rule. The general number rules report that case
             ' instead.
-            [When](Function(c) True,
-                Sub()
-                    RuleFor(Function(c) c.empresa).Cascade(CascadeMode.StopOnFirstFailure).
-                        NotEmpty().
-                        WithMessage("O código da empresa deve ser informado, quando o número da cotação geral não tiver sido informado.").
-                        GreaterThan(0).
-                        WithMessage("O código da empresa deve ser numérico e maior que zero, quando o número da cotação geral não tiver sido informado.").
-                        Must(Function(c) (c > 0 AndAlso c <= 32767)).
-                        WithMessage("O código da empresa da cotação deve estar no intervalo entre 1 e 32767.").
-                        Unless(Function(w) (Not IsNothing(w.numeroCotacaoGeral) AndAlso w.numeroCotacaoGeral <> 0))
-                End Sub)
+            RuleFor(Function(c) c.empresa).Cascade(CascadeMode.StopOnFirstFailure).
+                NotEmpty().
+                WithMessage("O código da empresa deve ser informado, quando o número da cotação geral não tiver sido informado.").
+                GreaterThan(0).
+                WithMessage("O código da empresa deve ser numérico e maior que zero, quando o número da cotação geral não tiver sido informado.").
+                Must(Function(c) (c > 0 AndAlso c <= 32767)).
+                WithMessage("O código da empresa da cotação deve estar no intervalo entre 1 e 32767.").
+                Unless(Function(w) (Not IsNothing(w.numeroCotacaoGeral) AndAlso w.numeroCotacaoGeral <> 0))
 
             [When](Function(c) IsNothing(c.fornecedor),
                 Sub()
