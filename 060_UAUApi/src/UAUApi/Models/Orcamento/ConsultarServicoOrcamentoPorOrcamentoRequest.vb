@@ -33,7 +33,7 @@ Public Class ConsultarServicoOrcamentoPorOrcamentoRequestValidation : Inherits A
 
             End Sub)
 
-        [When](Function(c) Not IsNothing(c.numOrcamento),
+        [When](Function(c) c.numOrcamento = 0,
              Sub()
                  RuleFor(Function(c) c.numOrcamento).NotEmpty().WithMessage("O número do orçamento deve ser informado.")
 
