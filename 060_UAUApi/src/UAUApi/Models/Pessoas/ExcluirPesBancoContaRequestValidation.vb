@@ -34,15 +34,21 @@ Namespace UAUApi.Models.Pessoas
             RuleFor(Function(x) x.conta) _
                 .Cascade(CascadeMode.StopOnFirstFailure) _
                 .NotEmpty().WithMessage("A conta é obrigatória.") _
-                .Must(Function(c) c.Replace("-", "").All(Function(ch) Char.IsDigit(ch)) AndAlso c.Replace("-", "").Trim("0"c).Length > 0).WithMessage("A conta deve ser numérico e maior que zero.") _
+                .Must(AddressOf DigitosComTracoMaiorQueZero).WithMessage("A conta deve ser numérico e maior que zero.") _
                 .MaximumLength(15).WithMessage("A conta deve possuir no máximo 15 caracteres e estar no formato Ex. 10200-3.")
 
             RuleFor(Function(x) x.agencia) _
                 .Cascade(CascadeMode.StopOnFirstFailure) _
                 .NotEmpty().WithMessage("A agência é obrigatória.") _
-                .Must(Function(a) a.Replace("-", "").All(Function(ch) Char.IsDigit(ch)) AndAlso a.Replace("-", "").Trim("0"c).Length > 0).WithMessage("A agência deve ser numérico e maior que zero.") _
+                .Must(AddressOf DigitosComTracoMaiorQueZero).WithMessage("A agência deve ser numérico e maior que zero.") _
                 .MaximumLength(10).WithMessage("A agência deve possuir no máximo 10 caracteres.")
         End Sub
+
+        ''' <summary>Digits and "-" only, with at least one digit other than 0, e.g. "10200-3".</summary>
+        Private Shared Function DigitosComTracoMaiorQueZero(valor As String) As Boolean
+            Dim digitos As String = valor.Replace("-", "")
+            Return digitos.All(Function(ch) Char.IsDigit(ch)) AndAlso digitos.Trim("0"c).Length > 0
+        End Function
     End Class
 
 End Namespace
