@@ -496,13 +496,9 @@ Namespace ClassesDeNegocio.NFSaida
             ' NullReferenceException.
             Dim reflexapropriedade = Me.GetType().BaseType().GetField("_" + columnName, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic)
 
-            If reflexapropriedade.FieldType.Name = "Int64" Then
-                reflexapropriedade.SetValue(Me, Nothing)
-            Else
-                ' Writing Nothing is what IsColumnNullBase reads back as null; for a non-nullable
-                ' value type field SetValue stores the type's default instead.
-                reflexapropriedade.SetValue(Me, Nothing)
-            End If
+            ' Writing Nothing is what IsColumnNullBase reads back as null; for a non-nullable
+            ' value type field SetValue stores the type's default instead.
+            reflexapropriedade.SetValue(Me, Nothing)
         End Sub
 
 #End Region
