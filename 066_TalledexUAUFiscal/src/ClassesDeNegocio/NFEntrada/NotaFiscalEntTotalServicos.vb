@@ -508,10 +508,6 @@ Namespace ClassesDeNegocio.NFEntrada
                 objNotafiscal.ValIBSUF_nfets = Me.ValIBSUF_nfets
                 objNotafiscal.ValIBSMunicipio_nfets = Me.ValIBSMunicipio_nfets
 
-                If Not String.IsNullOrEmpty(Me.CodImpostoCBS_nfets) Then objNotafiscal.CodImpostoCBS_nfets = Me.CodImpostoCBS_nfets
-                If Not String.IsNullOrEmpty(Me.CodImpostoIBSUF_nfets) Then objNotafiscal.CodImpostoIBSUF_nfets = Me.CodImpostoIBSUF_nfets
-                If Not String.IsNullOrEmpty(Me.CodImpostoIBSMun_nfets) Then objNotafiscal.CodImpostoIBSMun_nfets = Me.CodImpostoIBSMun_nfets
-
                 objNotafiscal.ISSPossuiDiferencaXML_nfets = Me.ISSPossuiDiferencaXML_nfets
                 objNotafiscal.IRRFPossuiDiferencaXML_nfets = Me.IRRFPossuiDiferencaXML_nfets
                 objNotafiscal.PISPossuiDiferencaXML_nfets = Me.PISPossuiDiferencaXML_nfets
