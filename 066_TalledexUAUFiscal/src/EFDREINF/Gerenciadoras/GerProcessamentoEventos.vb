@@ -486,18 +486,7 @@ Namespace EFDREINF.Gerenciadoras
         Private Sub SetarCampoNullo(ByRef info As EventoREINFInfo, ByRef dados As Recordset, Coluna As String)
             Try
                 If Not IsDBNull(dados.Fields(Coluna).Value) Then
-                    Select Case Coluna
-                        Case "DataRetorno_evtr"
-                            info.DataRetorno_evtr = dados.Fields(Coluna).Value
-                        Case "DataInicio_evtr"
-                            info.DataInicio_evtr = dados.Fields(Coluna).Value
-                        Case "DataTermino_evtr"
-                            info.DataTermino_evtr = dados.Fields(Coluna).Value
-                        Case "DataCadastro_evtr"
-                            info.DataCadastro_evtr = dados.Fields(Coluna).Value
-                        Case Else
-                            info.DataEntrega_evtr = dados.Fields(Coluna).Value
-                    End Select
+                    info.SetValueColumn(Coluna, dados.Fields(Coluna).Value)
                 Else
                     info.SetColumnNull(Coluna)
                 End If
