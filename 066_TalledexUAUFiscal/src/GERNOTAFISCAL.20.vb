@@ -110,8 +110,6 @@ Partial Public Class GerNotaFiscal
 
                            ", empresaVenda, FormatarTextoSql(obraVenda), numeroVenda, FormatarListaTextoSql(chave)))
 
-            repoVinculoNotaVendaParcelaExec.ExecuteSql(stringSQL.ToString())
-
             ' With executar True the result is an empty string; with False the DELETE text itself
             ' is returned.
             If executar Then
