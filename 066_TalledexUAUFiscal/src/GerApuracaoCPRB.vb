@@ -185,6 +185,7 @@ Public Class GerApuracaoCPRB
             sql.AppendLine("LEFT JOIN Estabelecimento WITH (NOLOCK) ")
             sql.AppendLine("	ON Estabelecimento.CodEmp_Est = Empresas.Empresa ")
             sql.AppendLine("WHERE Estabelecimento.CodObr_Est IS NULL")
+            sql.AppendLine("ORDER BY Empresas.MatrizFilial ")
             rsEmpresas = tApuracaoCPRB.ExecuteSql(sql.ToString)
 
             Return rsEmpresas
@@ -1625,12 +1626,12 @@ Public Class GerApuracaoCPRB
                     infoApuracaoCPRBDetalhe = New ApuracaoCPRBDetalheInfo
                     ' A site that already has a REINF event keeps its saved detail number.
                     ' GravarDadosDetalhe then alters that row instead of inserting a new one, so
-                    ' the link to the event survives. New sites take the next number in the
-                    ' staging detail table.
+                    ' the link to the event survives. New sites take a number above those in the
+                    ' staging and saved detail tables.
                     If Dbl(rsDadosDetail.Fields("NumEvento_evapd").Value) > 0 Then
                         infoApuracaoCPRBDetalhe.Num_ApCprbD = CInt(Dbl(rsDadosDetail.Fields("Num_ApCprbD").Value))
                     Else
-                        infoApuracaoCPRBDetalhe.Num_ApCprbD = GetProximoNumero(nomeTabDetalheApuracaoCPRB, "Num_ApCprbD")
+                        infoApuracaoCPRBDetalhe.Num_ApCprbD = Math.Max(GetProximoNumero(nomeTabDetalheApuracaoCPRB, "Num_ApCprbD"), GetProximoNumero("ApuracaoCPRBDetalhe", "Num_ApCprbD"))
                     End If
                     ' Every detail, including those of group companies, points to the header
                     ' staged last.
@@ -1735,7 +1736,6 @@ Public Class GerApuracaoCPRB
                         If Dbl(rsDadosDetail.Fields("Situacao_evtr").Value) = 1 Then
                             infoApuracaoCPRBAjustes.TipoAjuste_ApCprbA = rsDadosNotas.Fields("TipoAjuste_ApCprbA").Value
                             infoApuracaoCPRBAjustes.CodAjuste_ApCprbA = rsDadosNotas.Fields("CodAjuste_ApCprbA").Value
-                            infoApuracaoCPRBAjustes.Observacao_ApCprbA = rsDadosNotas.Fields("Observacao_ApCprbA").Value
                             If IsDBNull(rsDadosNotas.Fields("Observacao_ApCprbA").Value) Then
                                 infoApuracaoCPRBAjustes.SetColumnNull(infoApuracaoCPRBAjustes.ColumnNames.Observacao_ApCprbA)
                             Else
@@ -1893,7 +1893,7 @@ Public Class GerApuracaoCPRB
             Do While Not rsAp.EOF
                 infoApuracaoCPRBDetalhe = New ApuracaoCPRBDetalheInfo
 
-                infoApuracaoCPRBDetalhe.Num_ApCprbD = GetProximoNumero(nomeTabDetalheApuracaoCPRB, "Num_ApCprbD")
+                infoApuracaoCPRBDetalhe.Num_ApCprbD = Math.Max(GetProximoNumero(nomeTabDetalheApuracaoCPRB, "Num_ApCprbD"), GetProximoNumero("ApuracaoCPRBDetalhe", "Num_ApCprbD"))
                 infoApuracaoCPRBDetalhe.CodEmp_ApCprbD = rsAp.Fields("CodEmp_ApCprbD").Value
                 infoApuracaoCPRBDetalhe.NumInscEstab_ApCprbD = rsAp.Fields("NumInscEstab_ApCprbD").Value
                 infoApuracaoCPRBDetalhe.TipoInscEstab_ApCprbD = rsAp.Fields("TipoInscEstab_ApCprbD").Value
