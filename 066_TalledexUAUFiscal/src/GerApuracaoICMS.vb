@@ -203,6 +203,7 @@ Public Class GerApuracaoICMS
 
                 ' A left join keeps invoices that have no difference items; their sum is 0.
                 .Joins.Add("ItensNotaFiscalEntProdutoDifICMS", JoinParameter.enumJoinType.LeftOuterJoin)
+                .Joins("ItensNotaFiscalEntProdutoDifICMS").Empresa_nfe.JoinColumn = "Empresa_infep"
                 .Joins("ItensNotaFiscalEntProdutoDifICMS").Num_nfe.JoinColumn = "NumNfe_infep"
 
                 .Where.NumApd_nfe.UseParameter = False
@@ -501,14 +502,15 @@ Public Class GerApuracaoICMS
             sComando.AppendLine("	AND EmpFiscalICMS.ContribuinteICMS_efisc = 1 ")
 
             ' A configuration is kept if it starts within the window's days of that month. It is
-            ' also kept if it is the open-ended latest one and starts on or before the window end.
+            ' also kept if it starts on or before the window end and is open-ended or ends on or
+            ' after the window start.
             sComando.AppendFormat("   AND ((YEAR(EmpFiscalICMS.DataInicial) = {0}", DataInicio.Year)
             sComando.AppendLine()
             sComando.AppendFormat("   AND MONTH(EmpFiscalICMS.DataInicial) = {0} ", DataInicio.Month)
             sComando.AppendLine()
             sComando.AppendFormat("   AND DAY(EmpFiscalICMS.DataInicial) BETWEEN {0} AND {1})", objRetorno(0), objRetorno(1))
             sComando.AppendLine()
-            sComando.AppendFormat("   OR (EmpFiscalICMS.DataInicial <= '{0}' AND EmpFiscalICMS.DataFinal IS NULL)) ", Format(DataFinal, "MM/dd/yyyy"))
+            sComando.AppendFormat("   OR (EmpFiscalICMS.DataInicial <= '{0}' AND (EmpFiscalICMS.DataFinal IS NULL OR EmpFiscalICMS.DataFinal >= '{1}'))) ", Format(DataFinal, "MM/dd/yyyy"), Format(DataInicio, "MM/dd/yyyy"))
 
             Return sComando.ToString
         Catch ex As Exception
@@ -889,6 +891,8 @@ Public Class GerApuracaoICMS
         Try
             With oTabICMSInterestadual
                 .Query.AddResultColumn("AliquotaICMS_ticms")
+                ' Each row holds one nation for both origin and destination.
+                If codNacaoOrigem <> codNacaoDestino Then Return 0
                 .Where.CodNacao_ticms.Value = codNacaoOrigem
                 .Where.UFOrigem_ticms.Value = ufOrigem
                 .Where.CodNacao_ticms.Value = codNacaoDestino
