@@ -167,7 +167,8 @@ Public Class GerCFOP : Implements IDisposable
 					resultadoValidacao.AddMensagem("Opção de Ativo/Inativo para CFOP inválida!")
 					resultadoValidacao.Sucesso = False
 			End Select
-			' Sucesso is set again from this lookup alone: True only when a row matches the code,
+			If Not resultadoValidacao.Sucesso Then Return resultadoValidacao
+			' With valid options, Sucesso is set again from this lookup alone: True only when a row matches the code,
 			' type and status filters.
 			repCFOP.Query.Load("AND")
 			If Not repCFOP.DefaultView.EOF Then
