@@ -13,6 +13,7 @@ Public Class GerCTe
 
 		Try
 			cte.Insert(Info)
+			result.Sucesso = True
 
 			Return result
 		Catch ex As Exception
