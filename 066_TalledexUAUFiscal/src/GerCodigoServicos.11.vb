@@ -115,7 +115,7 @@ Partial Public Class GerCodigoServicos
                                                      "													                UNION ALL " & vbNewLine &
                                                      "												                   SELECT Num_csf, NumCimpCSLL_csf AS NumImposto, 4 tipoImpostoCad FROM CodigoServicoFiscal " & vbNewLine &
                                                      "													                UNION ALL " & vbNewLine &
-                                                     "													               SELECT TOP 1 CodigoImposto.Num_csf, CodigoImposto.NumImposto, CodigoImposto.tipoImpostoCad FROM (
+                                                     "													               SELECT IssAux.Num_csf, IssAux.NumImposto, IssAux.tipoImpostoCad FROM (SELECT TOP 1 CodigoImposto.Num_csf, CodigoImposto.NumImposto, CodigoImposto.tipoImpostoCad FROM (
 																	SELECT ci.Num_csf, CodigoImposto.Num_Cimp NumImposto, ci.tipoImpostoCad, 0 ORIGEM
 																	FROM CodigoImposto
 																	INNER JOIN (
@@ -126,7 +126,7 @@ Partial Public Class GerCodigoServicos
 																	) ci ON CodigoImposto.NumImp_Cimp = ci.NumImp_Cimp AND CodigoImposto.NumCidade_Cimp = {1}
 																	UNION ALL 
 																	SELECT Num_csf, NumCimpISS_csf AS NumImposto, 6 tipoImpostoCad,  1 ORIGEM FROM CodigoServicoFiscal WHERE Num_csf = Composicoes.NumCsf_comp
-																) CodigoImposto ORDER BY CodigoImposto.ORIGEM
+																) CodigoImposto ORDER BY CodigoImposto.ORIGEM) AS IssAux
                                                       UNION ALL
 		                                                SELECT Num_csf,NumCimpCBS_csf AS NumImposto,7 tipoImpostoCad FROM CodigoServicoFiscal
 		                                                UNION ALL
