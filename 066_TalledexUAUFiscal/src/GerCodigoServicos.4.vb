@@ -91,19 +91,18 @@ Partial Public Class GerCodigoServicos
                     Aliquota.PorcBaseCalculoISS_csfp = oCodigoServicoFiscalPessoa.PorcBaseCalculoISS_csfp
                     Aliquota.PorcISS_csfp = oCodigoServicoFiscalPessoa.PorcISS_csfp
                     Aliquota.DeduzirNfISS_csfp = oCodigoServicoFiscalPessoa.DeduzirNfISS_csfp
-                    Return Aliquota
-                End If
-
-                Dim oCodigoServicoFiscalPrefeitura As New CodigoServicoFiscalPrefeitura
-                oCodigoServicoFiscalPrefeitura = BuscarCodigoServicoFiscalPorPrefeitura(CodigoServico, CInt(CodigoCidadeEmitente), CInt(CodigoCidadePrestacao), "", "")
-                If Not oCodigoServicoFiscalPrefeitura.DefaultView.EOF Then
-                    Aliquota.PorcBaseCalculoISS_csfp = oCodigoServicoFiscalPrefeitura.PorcBaseCalculoISS_csfp
-                    Aliquota.PorcISS_csfp = oCodigoServicoFiscalPrefeitura.PorcISS_csfp
-                    Aliquota.DeduzirNfISS_csfp = oCodigoServicoFiscalPrefeitura.DeduzirNfISS_csfp
-                    ' A city set on the city hall row replaces the issuing city for the tax code
-                    ' lookup.
-                    If Not String.IsNullOrEmpty(oCodigoServicoFiscalPrefeitura.GetColumn("NumCid_csfp").ToString()) Then
-                        CidadeImposto = CInt(MetodosGerais.SeparaCodigo(CStr(oCodigoServicoFiscalPrefeitura.GetColumn("NumCid_csfp")), ""))
+                Else
+                    Dim oCodigoServicoFiscalPrefeitura As New CodigoServicoFiscalPrefeitura
+                    oCodigoServicoFiscalPrefeitura = BuscarCodigoServicoFiscalPorPrefeitura(CodigoServico, CInt(CodigoCidadeEmitente), CInt(CodigoCidadePrestacao), "", "")
+                    If Not oCodigoServicoFiscalPrefeitura.DefaultView.EOF Then
+                        Aliquota.PorcBaseCalculoISS_csfp = oCodigoServicoFiscalPrefeitura.PorcBaseCalculoISS_csfp
+                        Aliquota.PorcISS_csfp = oCodigoServicoFiscalPrefeitura.PorcISS_csfp
+                        Aliquota.DeduzirNfISS_csfp = oCodigoServicoFiscalPrefeitura.DeduzirNfISS_csfp
+                        ' A city set on the city hall row replaces the issuing city for the tax code
+                        ' lookup.
+                        If Not String.IsNullOrEmpty(oCodigoServicoFiscalPrefeitura.GetColumn("NumCid_csfp").ToString()) Then
+                            CidadeImposto = CInt(MetodosGerais.SeparaCodigo(CStr(oCodigoServicoFiscalPrefeitura.GetColumn("NumCid_csfp")), ""))
+                        End If
                     End If
                 End If
 
