@@ -45,7 +45,7 @@ Partial Public Class GerCodigoServicos
 
                             Dim numCid = oBrowse.LinhaSelecionada("NumCid_csfp").ToString().Trim()
                             Dim CodigoTributacao = oBrowse.LinhaSelecionada("CodTributacaoMunicipio_csfp").ToString().Trim()
-                            oRet.Filter = "CodServico_csfp = '" & codigoSelecionado & "' AND NumCid_csfp = '" & numCid & "' AND CodTributacaoMunicipio_csfp =  '" & CodigoTributacao & "' "
+                            oRet.Filter = "CodServico_csfp = '" & codigoSelecionado.Replace("'", "''") & "' AND NumCid_csfp = '" & numCid.Replace("'", "''") & "' AND CodTributacaoMunicipio_csfp =  '" & CodigoTributacao.Replace("'", "''") & "' "
                         End If
                         ' Returned as is when only one row matched.
                         Return oRet
@@ -88,8 +88,8 @@ Partial Public Class GerCodigoServicos
         Dim oInfo As New CodigoServicoFiscalPrefeitura
         Dim queryString = New StringBuilder()
         ' For example, service 12, city 3550, retention True and code "" give the key
-        ' "12_3550_True_". Nothing and "" produce the same key.
-        Dim _key As String = String.Format("{0}_{1}_{2}_{3}", numeroServico, cidade, reterIss, codigoServico)
+        ' "12_3550_True__False". Nothing and "" produce different keys.
+        Dim _key As String = String.Format("{0}_{1}_{2}_{3}_{4}", numeroServico, cidade, reterIss, codigoServico, IsNothing(codigoServico))
         Try
 
             If Not _cacheCodigoServicoFiscalPrefeitura.ContainsKey(_key) Then
@@ -127,6 +127,7 @@ Partial Public Class GerCodigoServicos
                 oInfo.loadDefaultView(queryString.ToString)
                 _cacheCodigoServicoFiscalPrefeitura(_key) = oInfo
             Else
+                _cacheCodigoServicoFiscalPrefeitura(_key).Filter = ""
                 Return _cacheCodigoServicoFiscalPrefeitura(_key)
             End If
             Return oInfo
