@@ -240,6 +240,10 @@ Partial Public Class GerCodigoServicos
                                                                 SELECT {0} AS Num_csf, CodigoImposto.Num_Cimp NumImposto, 6 tipoImpostoCad, 0 ORIGEM
 														FROM CodigoImposto
 														WHERE CodigoImposto.NumCidade_Cimp = {1}
+														  AND CodigoImposto.AtInat_Cimp = 0
+														  AND EXISTS (SELECT NULL FROM TipoImposto
+														               WHERE TipoImposto.Num_Imp = CodigoImposto.NumImp_Cimp
+														                 AND TipoImposto.TipoImposto_imp = 6)
 													    UNION ALL 
 													    SELECT Num_csf, NumCimpISS_csf AS NumImposto, 6 tipoImpostoCad, 1 ORIGEM 
                                                                 FROM CodigoServicoFiscal 
