@@ -146,7 +146,11 @@ Partial Public Class GerCodigoServicos
                                 ' The item's share of the measurement total spreads the IRRF
                                 ' deduction across items. For example, 300 of 1200 gives 0.25, so
                                 ' a deduction of 100 contributes 25.
-                                PercentualDed = (ValorServico / _totalItensMedicao)
+                                If _totalItensMedicao <> 0 Then
+                                    PercentualDed = (ValorServico / _totalItensMedicao)
+                                Else
+                                    PercentualDed = 1
+                                End If
                                 Dim valDedutivelAtribuir As Double
                                 valDedutivelAtribuir = PercentualDed * AliquotaCodServFisPF2.ValorDeducao
 
@@ -388,7 +392,11 @@ Partial Public Class GerCodigoServicos
                                 Dim PercentualDed As Double
                                 ' Same share as in the other overload. For example, 500 of 2000
                                 ' gives 0.25 of the deduction.
-                                PercentualDed = (ValorServico / _totalItensMedicao)
+                                If _totalItensMedicao <> 0 Then
+                                    PercentualDed = (ValorServico / _totalItensMedicao)
+                                Else
+                                    PercentualDed = 1
+                                End If
                                 Dim valDedutivelAtribuir As Double
                                 valDedutivelAtribuir = PercentualDed * AliquotaCodServFisPF.ValorDeducao
 
