@@ -43,7 +43,9 @@ Public Class GerConfigImpContrib
         Catch ex As Exception
             ' Undoes every row inserted so far. The bare Throw then passes the original exception
             ' and stack trace on to the caller.
-            transaction.RollbackTransaction()
+            If transaction IsNot Nothing Then
+                transaction.RollbackTransaction()
+            End If
             Throw
         End Try
 
@@ -65,7 +67,7 @@ Public Class GerConfigImpContrib
             ' Style 104 reads the text as dd.mm.yyyy, and the DATE type drops the time of day.
             ' Single quotes in the user name are doubled so it stays one SQL literal, e.g. a'b
             ' becomes a''b.
-            strSQL.AppendLine($"PorcParceria_cspc, GerarReceitaFutura_cspc, ApuracaoReceitaBruta_cspc, CodigoReceita_cspc, AtivoInat_cspc, CONVERT(DATE, '{DateTime.Now}', 104), '{Replace(usuarioLogado, "'", "''")}', NULL, PeriodoApuracao_cspc, ")
+            strSQL.AppendLine($"PorcParceria_cspc, GerarReceitaFutura_cspc, ApuracaoReceitaBruta_cspc, CodigoReceita_cspc, AtivoInat_cspc, CONVERT(DATE, '{DateTime.Now.ToString("dd.MM.yyyy", Globalization.CultureInfo.InvariantCulture)}', 104), '{Replace(usuarioLogado, "'", "''")}', NULL, PeriodoApuracao_cspc, ")
             strSQL.AppendLine("PercentualCisao_cspc, DataSituacaoEspecial_cspc, EstimativaLucroRealAnual_cspc, PorcAliqIRPJ_cspc, PorcAliqCSLL_cspc, ValLimiteAdicIRPJ_cspc, PorcAliqAdicIRPJ_cspc, ")
             ' Padrao_cspc is forced to 0, so the copy never takes over the default flag from its
             ' source.
