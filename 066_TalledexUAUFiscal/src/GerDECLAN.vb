@@ -118,9 +118,9 @@ Imports Talledex.UAU.Repositorio
             strSql.AppendLine("	AND NotaFiscalEntTotalProduto.NumNfe_nfetp = NotasFiscaisEnt.Num_nfe ")
             strSql.AppendLine("INNER JOIN CFOP ")
             strSql.AppendLine("	ON CFOP.CodFiscal_cfop = ItensNotaFiscalEntProduto.CFOP_infep ")
-            strSql.AppendFormat("WHERE EmpresaEscr_nfe IN ({0}) ", empresas)
+            strSql.AppendFormat("WHERE EmpresaEscr_nfe IN ({0}) ", String.Join(",", empresas.Split(","c).Select(Function(e) CInt(e.Trim()).ToString()).ToArray()))
 
-            strSql.AppendFormat("	AND YEAR(DataSaiEnt_nfe) = {0} ", anoBase)
+            strSql.AppendFormat("	AND YEAR(DataSaiEnt_nfe) = {0} ", CInt(anoBase))
             strSql.AppendLine("    AND Especie_nfe = 'NF' ")
 
             strSql.AppendLine("	AND Tipo_nfe IN (0, 2) ")
@@ -129,7 +129,7 @@ Imports Talledex.UAU.Repositorio
             strSql.AppendFormat("    AND Tipo_cfop = {0} ", entDentroForaEstado)
 
             If cfops <> "" Then
-                strSql.AppendFormat("    AND CFOP_infep IN ('{0}')", cfops)
+                strSql.AppendFormat("    AND CFOP_infep IN ('{0}')", String.Join("','", cfops.Split(New String() {"','"}, StringSplitOptions.None).Select(Function(c) c.Replace("'", "''")).ToArray()))
             End If
 
             nfeDAO.loadDefaultView(strSql.ToString)
