@@ -186,10 +186,10 @@ Public Class GerDIEF
                 .DIni.Valor = dataReferencia
                 If periodicidadeMensal Then
                     ' Monthly ends on the last day of the reference month; annual ends on 31
-                    ' December of the year after dataReferencia's year.
+                    ' December of dataReferencia's year.
                     .DFin.Valor = New Date(dataReferencia.Year, dataReferencia.Month, Date.DaysInMonth(dataReferencia.Year, dataReferencia.Month))
                 Else
-                    .DFin.Valor = New Date(dataReferencia.Year + 1, 12, 31)
+                    .DFin.Valor = New Date(dataReferencia.Year, 12, 31)
                 End If
 
                 'Ocorrências;
@@ -1157,7 +1157,7 @@ Public Class GerDIEF
             SQL.AppendLine("    ON  NotaFiscalEntTotalProduto.Empresa_nfetp = NotasFiscaisEnt.Empresa_nfe ")
             SQL.AppendLine("   AND NotaFiscalEntTotalProduto.NumNfe_nfetp = NotasFiscaisEnt.Num_nfe ")
             SQL.AppendLine(String.Format("WHERE  EmpresaEscr_nfe IN ({0}) ", empresas))
-            SQL.AppendLine(String.Format("   AND DataSaiEnt_nfe BETWEEN  '{0}' AND '{1}' ", dataInicio.ToString("yyyy-MM-dd"), dataFim.ToString("yyyy-MM-dd")))
+            SQL.AppendLine(String.Format("   AND CONVERT(DATETIME, CONVERT(VARCHAR, DataSaiEnt_nfe, 101)) BETWEEN  '{0}' AND '{1}' ", dataInicio.ToString("yyyy-MM-dd"), dataFim.ToString("yyyy-MM-dd")))
             SQL.AppendLine("   AND Especie_nfe NOT IN ('OU', 'RE') ")
             SQL.AppendLine("   AND Tipo_nfe IN (0, 2) ")
             SQL.AppendLine("   AND Status_nfe = 1 ")
