@@ -26,10 +26,10 @@ Public Class GerDMS
             Serializar.NameSpaceSerializarAdd("", "")
             Dim conteudoXml As String = Serializar.Serializar(Dados)
             Dim Arquivo As WUI.CaixaDeDialogo.CaixaDeDialogo = New WUI.CaixaDeDialogo.CaixaDeDialogo
-            ' The name is strEntSaida plus ddMMyyyyhhmm, so "E" gives E, then 12 digits, then
-            ' .xml. hh is the 12-hour clock and there are no seconds, so calls in the same minute,
-            ' or twelve hours apart, reuse one name. Pasta is joined with a literal backslash.
-            Arquivo.SalvarArquivo(String.Format("{0}\{1}{2}.xml", Pasta, strEntSaida, Date.Now.ToString("ddMMyyyyhhmm")), conteudoXml, "UTF8")
+            ' The name is strEntSaida plus ddMMyyyyHHmm, so "E" gives E, then 12 digits, then
+            ' .xml. HH is the 24-hour clock and there are no seconds, so calls in the same minute
+            ' reuse one name. Pasta is joined with a literal backslash.
+            Arquivo.SalvarArquivo(String.Format("{0}\{1}{2}.xml", Pasta, strEntSaida, Date.Now.ToString("ddMMyyyyHHmm")), conteudoXml, "UTF8")
             Return True
         Catch ex As Exception
             ' Any failure is rethrown, so the method never returns False; callers get True or an
