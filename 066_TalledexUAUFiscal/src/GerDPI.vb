@@ -76,7 +76,7 @@ Public Class GerDPI
             sql &= " FROM FechaApur "
             sql &= " WHERE Empresa_fa In ( " & empresas & " ) "
             sql &= " And month(Mes_fa) =  " & dtReferencia.Month & " And year(Mes_fa) =  " & dtReferencia.Year
-            sql &= "GROUP BY OutDebDI_fa, EstCreDI_fa, SaldoTrans_fa, OutCreCI_fa, EstDebCI_fa, DeducAp_fa"
+            sql &= " HAVING COUNT(*) > 0"
 
             fechaFiscal.loadDefaultView(sql)
 
@@ -135,8 +135,8 @@ Public Class GerDPI
                 "    ON NotaFiscalEntTotalProduto.Empresa_nfetp = NotasFiscaisEnt.Empresa_nfe  " & vbCrLf &
                 "   AND NotaFiscalEntTotalProduto.NumNfe_nfetp = NotasFiscaisEnt.Num_nfe  " & vbCrLf &
                 "WHERE EmpresaEscr_nfe In (" & empresas & ")   " & vbCrLf &
-                "   AND CONVERT(DATETIME, CONVERT(VARCHAR, DataSaiEnt_nfe, 101)) BETWEEN '" & dtReferencia.ToString("yyyy") & "-" & dtReferencia.ToString("MM") & "-01'" & vbCrLf &
-                "   AND '" & dtReferencia.ToString("yyyy") & "-" & dtReferencia.ToString("MM") & "-" & DateTime.DaysInMonth(dtReferencia.Year, dtReferencia.Month) & "'" & vbCrLf &
+                "   AND CONVERT(DATETIME, CONVERT(VARCHAR, DataSaiEnt_nfe, 101), 101) BETWEEN '" & dtReferencia.ToString("yyyyMM") & "01'" & vbCrLf &
+                "   AND '" & dtReferencia.ToString("yyyyMM") & DateTime.DaysInMonth(dtReferencia.Year, dtReferencia.Month) & "'" & vbCrLf &
                 "   AND Especie_nfe NOT IN ('OU','RE')  " & vbCrLf &
                 "   AND Tipo_nfe IN(0,2)  " & vbCrLf &
                 "   AND Status_nfe = 1  " & vbCrLf &
