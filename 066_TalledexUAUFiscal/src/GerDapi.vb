@@ -430,7 +430,6 @@ Public Class GerDAPI
         str.Append("    AND Tipo_nf IN(0, 2)  ")
         str.Append("    AND NumNfAux_nf <> '0'  ")
         str.Append("    AND Status_nf = 0  ")
-        str.Append("    AND CFOP.Grupo_cfop = 1 ")
 
         rsAux = rs.LoadSqlRecordset(str.ToString, Nothing, CommandTypeEnum.adCmdText)
 
@@ -456,7 +455,7 @@ Public Class GerDAPI
             sqlString += " WHERE Empresa_fa IN ( " & ListaEmpresas(empresas) & " ) "
             ' Rows match on the month and year of Mes_fa, so the stored day does not matter.
             sqlString += " AND month(Mes_fa) =  " & dtReferencia.Month & " AND year(Mes_fa) =  " & dtReferencia.Year
-            sqlString += "GROUP BY OutDebDI_fa, EstCreDI_fa, SaldoTrans_fa, OutCreCI_fa, EstDebCI_fa, DeducAp_fa"
+            sqlString += " HAVING COUNT(*) > 0"
 
             rs.loadDefaultView(sqlString)
             Return rs
