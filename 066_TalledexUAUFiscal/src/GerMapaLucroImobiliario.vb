@@ -110,7 +110,7 @@ Public Class GerMapaLucroImobiliario
 
             Next
 
-            Task.Run(Sub() Task.WhenAll(tasks)).Wait()
+            Task.WhenAll(tasks).Wait()
 
         Catch ex As Exception
             Throw New ExceptionValidacaoUAU(ex.Message, Nothing, EnumErrosUAU.ErroAtualizarMapaLucroImobiliario)
@@ -161,6 +161,7 @@ Public Class GerMapaLucroImobiliario
                 End If
 
                 AprovaDesaprovaMapaLucroImobiliario(_statusMapa, _ListaDeMapasOrcamentoAtualizado, "Tela: Fechamento contábil")
+                _ListaDeMapasOrcamentoAtualizado.Clear()
 
             End If
 
@@ -1359,7 +1360,7 @@ Public Class GerMapaLucroImobiliario
         Dim stSqlMaiorNum As String
 
         infoOrcam = New MapaOrcamentoInfo
-        stSqlMaiorNum = "SELECT MAX(Num_mpoc) AS Num_mpoc FROM MapaOrcamento WHERE NumMpj_mpoc = " & numProjeto
+        stSqlMaiorNum = "SELECT ISNULL(MAX(Num_mpoc), 0) AS Num_mpoc FROM MapaOrcamento WHERE NumMpj_mpoc = " & numProjeto
         rsOrcam = buOrcam.ExecuteSql(stSqlMaiorNum, Nothing, UAUADODB.CommandTypeEnum.adCmdText, 0)
         infoOrcam.NumMpj_mpoc = numProjeto
         infoOrcam.Num_mpoc = rsOrcam.Fields("Num_mpoc").Value + 1
