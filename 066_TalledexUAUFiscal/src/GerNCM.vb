@@ -170,7 +170,7 @@ Public Class GerNCM
             ' Sucesso True means a row references the NCM. Mensagem names the table group for the
             ' delete message.
             If InfoInsumosGeral.RowCount > 0 Then
-                resExecucao.Mensagem = "Insumos gerais"
+                resExecucao.Mensagem = "Insumos gerais" & vbNewLine
                 resExecucao.Sucesso = True
             End If
 
@@ -194,7 +194,7 @@ Public Class GerNCM
             InfoComposicao.Query.Load()
 
             If InfoComposicao.RowCount > 0 Then
-                resExecucao.Mensagem = "Composições gerais"
+                resExecucao.Mensagem = "Composições gerais" & vbNewLine
                 resExecucao.Sucesso = True
             End If
 
@@ -218,7 +218,7 @@ Public Class GerNCM
             InfoProdutosGerais.Query.Load()
 
             If InfoProdutosGerais.RowCount > 0 Then
-                resExecucao.Mensagem = "Produtos gerais"
+                resExecucao.Mensagem = "Produtos gerais" & vbNewLine
                 resExecucao.Sucesso = True
             End If
 
@@ -242,7 +242,7 @@ Public Class GerNCM
             InfoItensNFS.Query.Load()
 
             If InfoItensNFS.RowCount > 0 Then
-                resExecucao.Mensagem = "Item de NF de saída"
+                resExecucao.Mensagem = "Item de NF de saída" & vbNewLine
                 resExecucao.Sucesso = True
             End If
 
@@ -266,7 +266,7 @@ Public Class GerNCM
             InfoItensNFE.Query.Load()
 
             If InfoItensNFE.RowCount > 0 Then
-                resExecucao.Mensagem = "Item de NF de entrada"
+                resExecucao.Mensagem = "Item de NF de entrada" & vbNewLine
                 resExecucao.Sucesso = True
             End If
 
@@ -290,7 +290,7 @@ Public Class GerNCM
             InfoBeneficio.Query.Load()
 
             If InfoBeneficio.RowCount > 0 Then
-                resExecucao.Mensagem = "Benefício NCM"
+                resExecucao.Mensagem = "Benefício NCM" & vbNewLine
                 resExecucao.Sucesso = True
             End If
 
@@ -348,7 +348,7 @@ Public Class GerNCM
             InfoReceitaBruta.Query.Load()
 
             If InfoReceitaBruta.RowCount > 0 Then
-                resExecucao.Mensagem = "Atividade receita bruta"
+                resExecucao.Mensagem = "Atividade receita bruta" & vbNewLine
                 resExecucao.Sucesso = True
             End If
 
