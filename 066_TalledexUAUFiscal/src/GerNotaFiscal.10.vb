@@ -125,8 +125,8 @@ Partial Public Class GerNotaFiscal
                 End If
             End If
 
-            ' The limit is applied before the Goiania rewrite below. Each two-character break
-            ' later grows to eight characters, so the returned text can exceed TamanhoString.
+            ' The limit is applied before the Goiania rewrite below and again while that rewrite
+            ' runs, because each two-character break there grows to eight characters.
             If Descricao.Length > TamanhoString Then
                 Descricao = Descricao.Substring(0, TamanhoString)
             End If
@@ -146,15 +146,26 @@ Partial Public Class GerNotaFiscal
                     ' address row returns EOF, and the text stays unchanged.
                     If Not IsDBNull(NotasFiscais.DefaultView.Fields("Prestador_CodIBGE_NfEnd").Value) AndAlso NotasFiscais.DefaultView.Fields("Prestador_CodIBGE_NfEnd").Value = CodigoMunicipioIBGE.Goiania Then
                         DescricaoTotais = ""
+                        Dim AnteriorCR As Boolean = False
                         For Each strDescricao As Char In Descricao
                             ' A CR and an LF are each replaced separately, so one vbNewLine break
                             ' becomes "\s\n\s\n". VB has no escape sequences, so "\s\n" is the
                             ' literal four-character text.
                             If strDescricao = vbNewLine OrElse Asc(strDescricao) = 13 OrElse Asc(strDescricao) = 10 Then
+                                If DescricaoTotais.Length + 4 > TamanhoString Then
+                                    If AnteriorCR AndAlso Asc(strDescricao) = 10 Then
+                                        DescricaoTotais = DescricaoTotais.Substring(0, DescricaoTotais.Length - 4)
+                                    End If
+                                    Exit For
+                                End If
                                 DescricaoTotais &= "\s\n"
                             Else
+                                If DescricaoTotais.Length + 1 > TamanhoString Then
+                                    Exit For
+                                End If
                                 DescricaoTotais &= strDescricao
                             End If
+                            AnteriorCR = (Asc(strDescricao) = 13)
                         Next
 
 
