@@ -33,7 +33,7 @@ Partial Public Class GerNotaFiscal
             If TipoNota = TipoNotaFiscais.Saida OrElse TipoNota = TipoNotaFiscais.EntradaESaida Then
 
                 ' The model is looked up before the query is built because it decides, further
-                ' down, whether items are sorted and whether the loaded view is returned at once.
+                ' down, whether items are sorted.
                 Dim tipoModeloNotaFiscal As TiposModelosNotasFiscais = BuscaTipoNotaFiscalSaidaExistente(Empresa_nf, Num_nf)
 
                 ' Marks the source of each row: 1 for outgoing here, 0 for incoming in the other
@@ -452,7 +452,7 @@ Partial Public Class GerNotaFiscal
 
                 '############################################# Tabela telefones das pessoas #######################################################################'
                 Dim SQL_PesTel As New StringBuilder
-                SQL_PesTel.Append("SELECT TOP 1 ddd_tel, fone_tel, pes_tel FROM PesTel")
+                SQL_PesTel.Append("SELECT ddd_tel, fone_tel, pes_tel FROM (SELECT ddd_tel, fone_tel, pes_tel, ROW_NUMBER() OVER (PARTITION BY pes_tel ORDER BY pes_tel) AS Ordem_tel FROM PesTel) AS Tel WHERE Ordem_tel = 1")
                 notasFiscais.Joins.Add(SQL_PesTel.ToString(), "PesTel", DAL.JoinParameter.enumJoinType.RightJoin, True)
                 notasFiscais.Joins("PesTel").AddJoinCondition(notasFiscais.Joins("Pessoas"), _Pessoas.Parameters.Cod_pes, DAL.WhereParameter.Operand.Equal).JoinColumn = "Pes_tel"
 
@@ -463,18 +463,16 @@ Partial Public Class GerNotaFiscal
                     notasFiscais.Where.Num_nf.Value = Num_nf
 
                     ' Item rows are sorted by item number, except for the MunicipalBrasilia model,
-                    ' which skips both this sort and the early return below.
+                    ' which skips this sort.
                     If Not tipoModeloNotaFiscal = TiposModelosNotasFiscais.MunicipalBrasilia Then
                         notasFiscais.Query.AddOrderBy("Num_infp", WhereParameter.Dir.ASC)
                     End If
 
                     notasFiscais.Query.Load("AND")
 
-                    ' Returning here ends the method for every outgoing invoice whose model is not
-                    ' MunicipalBrasilia, so the union code at the end is not reached.
-                    If Not tipoModeloNotaFiscal = TiposModelosNotasFiscais.MunicipalBrasilia Then
-                        Return notasFiscais.DefaultView
-                    End If
+                    ' Returning here ends the method for every outgoing invoice, so the union code
+                    ' at the end is not reached.
+                    Return notasFiscais.DefaultView
                 Else
                     ' In the combined case this query is never loaded on its own. Its SQL is
                     ' generated later and pasted into the union text, so each filter value is
@@ -526,9 +524,6 @@ Partial Public Class GerNotaFiscal
                 notasFiscaisEntrada.Query.AddResultExpression("''", "ConsumidorFinal_nf")
 
 
-                notasFiscaisEntrada.Query.AddResultColumn("TipoDebito_nfe", "TipoDebito_nfe")
-                notasFiscaisEntrada.Query.AddResultColumn("TipoCredito_nfe", "TipoNFCredito_nfe")
-                notasFiscaisEntrada.Query.AddResultColumn("FinalidadeNFe_nfe", "FinalidadeNFe_nfe")
                 notasFiscaisEntrada.Query.AddResultColumn("ChaveNFe_nfe", "ChaveNFe_nfe")
                 ' The _nfee columns come from the NotaFiscalEntElet join below. TipoCredito_nfe is
                 ' renamed to the outgoing name TipoNFCredito_nfe.
@@ -537,6 +532,9 @@ Partial Public Class GerNotaFiscal
                 notasFiscaisEntrada.Query.AddResultColumn("Protocolo_nfee", "Protocolo_nfe")
                 notasFiscaisEntrada.Query.AddResultColumn("Situacao_nfee", "Situacao_nfe")
                 notasFiscaisEntrada.Query.AddResultColumn("ProtocoloCancelamento_nfee", "ProtocoloCancelamento_nfe")
+                notasFiscaisEntrada.Query.AddResultColumn("TipoCredito_nfe", "TipoNFCredito_nfe")
+                notasFiscaisEntrada.Query.AddResultColumn("TipoDebito_nfe", "TipoDebito_nfe")
+                notasFiscaisEntrada.Query.AddResultColumn("FinalidadeNFe_nfe", "FinalidadeNFe_nfe")
                 ' CodModelo_mnf comes from ModeloNF, joined on NumMnf_nfe.
                 notasFiscaisEntrada.Query.AddResultColumn("CodModelo_mnf")
 
@@ -682,12 +680,6 @@ Partial Public Class GerNotaFiscal
                 notasFiscaisEntrada.Query.AddResultColumn("ValBaseCofinsCredito_infep", "ValBaseCofinsDebito_infp")
                 notasFiscaisEntrada.Query.AddResultColumn("PorcCofinsCredito_infep", "PorcCofinsDebito_infp")
                 notasFiscaisEntrada.Query.AddResultColumn("ValCofinsCredito_infep", "ValCofinsDebito_infp")
-                notasFiscaisEntrada.Query.AddResultColumn("NumCSOSN_infep", "NumCSOSN")
-                notasFiscaisEntrada.Query.AddResultColumn("CSOSN_infep", "CSOSN")
-                notasFiscaisEntrada.Query.AddResultColumn("OrigemProduto_infep", "OrigemProduto")
-
-                notasFiscaisEntrada.Query.AddResultColumn("PorcCreditoSimplesNacional_infep", "PorcCreditoSimplesNacional")
-                notasFiscaisEntrada.Query.AddResultColumn("ValCreditoSimplesNacional_infep", "ValCreditoSimplesNacional")
 
                 notasFiscaisEntrada.Query.AddResultExpression("STPis.Codigo_st", "CSTPis_infp")
                 notasFiscaisEntrada.Query.AddResultExpression("STCofins.Codigo_st", "CSTCofins_infp")
@@ -704,7 +696,7 @@ Partial Public Class GerNotaFiscal
                 notasFiscaisEntrada.Query.AddResultColumn("ValSeguro_nfetp", "ValSeguro_nftp")
                 notasFiscaisEntrada.Query.AddResultColumn("ValDesconto_nfetp", "ValDesconto_nftp")
                 notasFiscaisEntrada.Query.AddResultColumn("ValDespAcess_nfetp", "ValDespAcess_nftp")
-                notasFiscaisEntrada.Query.AddResultColumn("ValDespAcess_nfetp", "ValCMSDesonerado_nftp")
+                notasFiscaisEntrada.Query.AddResultColumn("0", "ValCMSDesonerado_nftp")
                 notasFiscaisEntrada.Query.AddResultColumn("ValBaseIcms_nfetp", "ValBaseIcms_nftp")
                 notasFiscaisEntrada.Query.AddResultColumn("ValIcms_nfetp", "ValIcms_nftp")
                 notasFiscaisEntrada.Query.AddResultColumn("ValBaseIcmsSub_nfetp", "ValBaseIcmsSub_nftp")
@@ -810,6 +802,13 @@ Partial Public Class GerNotaFiscal
 
                 notasFiscaisEntrada.Query.AddResultExpression(FormularioValTotalNF, "Status_nf")
                 notasFiscaisEntrada.Query.AddResultColumn("0", "NotaDeSaidaOuEntrada")
+
+                notasFiscaisEntrada.Query.AddResultColumn("NumCSOSN_infep", "NumCSOSN")
+                notasFiscaisEntrada.Query.AddResultColumn("CSOSN_infep", "CSOSN")
+                notasFiscaisEntrada.Query.AddResultColumn("OrigemProduto_infep", "OrigemProduto")
+
+                notasFiscaisEntrada.Query.AddResultColumn("PorcCreditoSimplesNacional_infep", "PorcCreditoSimplesNacional")
+                notasFiscaisEntrada.Query.AddResultColumn("ValCreditoSimplesNacional_infep", "ValCreditoSimplesNacional")
 
                 '########################### MODELO #################################
                 notasFiscaisEntrada.Joins.Add("ModeloNF", DAL.JoinParameter.enumJoinType.LeftJoin)
