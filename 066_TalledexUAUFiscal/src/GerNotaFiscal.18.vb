@@ -147,10 +147,13 @@ Partial Public Class GerNotaFiscal
             sbComando.Append("   ON empresas.Codigo_emp = ApuracaoDifAliqICMS.Empresa_apd ")
             sbComando.AppendFormat(" WHERE Empresa_apd = {0} ", CodigoEmpresa)
 
-            ' Once either date is given, both are written into the BETWEEN. An omitted bound is
-            ' compared as an empty string.
-            If DataInicioApuracao <> "" Or DataFimApuracao <> "" Then
-                sbComando.AppendFormat(" AND Data_apd BETWEEN '{0}' AND '{1}' ", Replace(DataInicioApuracao, "'", "''"), Replace(DataFimApuracao, "'", "''"))
+            ' Each date given bounds its own side of the range, both ends included. An omitted
+            ' bound leaves that side open.
+            If DataInicioApuracao <> "" Then
+                sbComando.AppendFormat(" AND Data_apd >= '{0}' ", Replace(DataInicioApuracao, "'", "''"))
+            End If
+            If DataFimApuracao <> "" Then
+                sbComando.AppendFormat(" AND Data_apd <= '{0}' ", Replace(DataFimApuracao, "'", "''"))
             End If
 
             If NumApuracao <> -1 Then
