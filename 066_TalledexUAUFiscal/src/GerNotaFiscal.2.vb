@@ -74,7 +74,7 @@ Partial Public Class GerNotaFiscal
             ObjNotaFiscalEnvio.Query.AddWhereParemeter(WhereParameter.Conj.And_, "NotasFiscais.EmpresaEscr_nf", System.Data.SqlDbType.Int, WhereParameter.Operand.Equal, EmpresaEscr_nf)
             ObjNotaFiscalEnvio.Query.AddConjunction(WhereParameter.Conj.And_)
             ObjNotaFiscalEnvio.Query.OpenParenthesis()
-            ObjNotaFiscalEnvio.Query.AddWhereParemeter(WhereParameter.Conj.And_, "NotaFiscalLoteRPSRet.NumProtocoloRec_nflr", System.Data.SqlDbType.VarChar, WhereParameter.Operand.StartsWith, "")
+            ObjNotaFiscalEnvio.Query.AddWhereParemeter(WhereParameter.Conj.And_, "NotaFiscalLoteRPSRet.NumProtocoloRec_nflr", System.Data.SqlDbType.VarChar, WhereParameter.Operand.IsNull, "")
             ObjNotaFiscalEnvio.Query.AddWhereParemeter(WhereParameter.Conj.Or_, "NotaFiscalLoteRPSRet.NumProtocoloRec_nflr", System.Data.SqlDbType.VarChar, WhereParameter.Operand.Equal, "")
             ObjNotaFiscalEnvio.Query.CloseParenthesis()
 
