@@ -109,7 +109,7 @@ Partial Public Class GerNotaFiscal
                                         ' even when the recordset repeats it or a later slip
                                         ' in the same call returns it again.
                                         NroUnicoNotaVendaParcela = rsVenda.Fields("EmpresaVenda").Value & "-" & rsVenda.Fields("ObraVenda").Value & "-" & rsVenda.Fields("NumVenda").Value & "-" & dtoNotaFiscalSaida.infoNotasFiscais.Num_nf & "-" & rsVenda.Fields("Tipo_Prc").Value & "-" & rsVenda.Fields("NumParc_Prc").Value & "-" & rsVenda.Fields("NumParcGer_Prc").Value
-                                        If Not vendaParcelaExistente.Contains(NroUnicoNotaVendaParcela) Then
+                                        If Not ("|" & vendaParcelaExistente).Contains("|" & NroUnicoNotaVendaParcela & "|") Then
                                             ' An instalment that already has an invoice number
                                             ' linked is not linked again. It is reported
                                             ' instead.
@@ -126,8 +126,8 @@ Partial Public Class GerNotaFiscal
                                                 IncluirVinculoNotaVendaParcela(rsVenda.Fields("EmpresaVenda").Value, dtoNotaFiscalSaida.infoNotasFiscais.Num_nf, rsVenda.Fields("ObraVenda").Value, rsVenda.Fields("NumVenda").Value, rsVenda.Fields("NumParc_Prc").Value, rsVenda.Fields("NumParcGer_Prc").Value, rsVenda.Fields("Tipo_Prc").Value, usuario, CDate(DateTime.Now.ToString("yyyy-MM-dd HH:mm")))
                                             End If
                                             ' Keys build up across every slip in the call and
-                                            ' are separated by "|". The check above is a plain
-                                            ' substring search on this text.
+                                            ' are separated by "|". The check above searches this
+                                            ' text for the whole key between separators.
                                             vendaParcelaExistente = NroUnicoNotaVendaParcela & "|" & vendaParcelaExistente
                                         End If
                                         rsVenda.MoveNext()
