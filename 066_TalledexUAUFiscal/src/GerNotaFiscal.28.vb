@@ -327,7 +327,7 @@ Partial Public Class GerNotaFiscal
 
                 .TipoPes_NfEnd = rsEmpresa.Fields("TipoPes").Value
 
-                If rsEmpresa.Fields("CNPJ").Value <> "" Then
+                If rsEmpresa.Fields("CNPJ").Value & "" <> "" Then
                     .CNPJ_NfEnd = rsEmpresa.Fields("CNPJ").Value & ""
                 Else
                     .SetColumnNullBase(.ColumnNames.CNPJ_NfEnd)
