@@ -44,19 +44,21 @@ Partial Public Class GerNotaFiscal
             ' below.
             bcEmpresas = bcComp.BuscarConfigRedICMSEmp(codEmpresa)
 
-            'Se a origem  é do DCTF a gente pega o proprio regime tributario
-            regimeTrib = CByte(bcEmpresas.DefaultView.Fields("RegTributario_efisc").Value)
-            'Quando o usuario escolhe a origem do DCTF o regime esta sendo atualizado a origem (0 -NORMAL LUCRO REAL E LUCRO PRESUMIDO, 1- SIMPLES NACIONAL. Ao preencher a NF de serviço deve-se respeitar o regime da NF e não da empresa. Regime 1 Serviço Simples, Regtributario 2 preS
-            regimeTrib = RetornaRegimeTributarioNFSimplesNacional(regimeTrib)
             ' With no company configuration row, neither infoNotasFiscais nor
             ' infoNotaFiscalServElet is filled.
             If bcEmpresas.RowCount > 0 Then
+                'Se a origem  é do DCTF a gente pega o proprio regime tributario
+                regimeTrib = CByte(bcEmpresas.DefaultView.Fields("RegTributario_efisc").Value)
+                'Quando o usuario escolhe a origem do DCTF o regime esta sendo atualizado a origem (0 -NORMAL LUCRO REAL E LUCRO PRESUMIDO, 1- SIMPLES NACIONAL. Ao preencher a NF de serviço deve-se respeitar o regime da NF e não da empresa. Regime 1 Serviço Simples, Regtributario 2 preS
+                regimeTrib = RetornaRegimeTributarioNFSimplesNacional(regimeTrib)
                 With DTONFSaida.infoNotasFiscais
                     .Empresa_nf = CShort(codEmpresa)
                     .Obra_nf = codObra
-                    ' The invoice number comes from the "NumNotaFiscalSaida" counter of this
-                    ' company.
-                    .Num_nf = bcGerNumControl.GeraNumControl("NumNotaFiscalSaida", codEmpresa)
+                    ' When gerarNumControl is True, the invoice number comes from the
+                    ' "NumNotaFiscalSaida" counter of this company.
+                    If gerarNumControl Then
+                        .Num_nf = bcGerNumControl.GeraNumControl("NumNotaFiscalSaida", codEmpresa)
+                    End If
                     .NumNfAux_nf = CStr(0)
                     .Usuario_nf = Usuario
                     .Tipo_nf = 1
