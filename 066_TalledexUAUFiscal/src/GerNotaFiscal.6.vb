@@ -315,7 +315,7 @@ Partial Public Class GerNotaFiscal
 
             Dim SQLPesTel As New StringBuilder
 
-            SQLPesTel.Append("SELECT TOP 1 ddd_tel, fone_tel, pes_tel FROM PesTel")
+            SQLPesTel.Append("SELECT ddd_tel, fone_tel, pes_tel FROM (SELECT ddd_tel, fone_tel, pes_tel, ROW_NUMBER() OVER (PARTITION BY pes_tel ORDER BY ddd_tel, fone_tel) AS Ordem_tel FROM PesTel) AS PesTelOrdem WHERE Ordem_tel = 1")
             NotasFiscais.Joins.Add(SQLPesTel.ToString, "PesTel", JoinParameter.enumJoinType.LeftOuter, True)
             NotasFiscais.Joins("PesTel").AddJoinCondition(NotasFiscais.Joins("Pessoas"), _Pessoas.Parameters.Cod_pes, WhereParameter.Operand.Igual).JoinColumn = "Pes_tel"
 
