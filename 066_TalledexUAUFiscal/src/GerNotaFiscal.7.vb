@@ -220,8 +220,8 @@ Partial Public Class GerNotaFiscal
                     Mensagem.AppendLine("")
 
                     If Tipo_nf = 1 And NfEletronica_nf = 1 Then
-                        ' Only 0 prints as "Próprio". Any other stored value prints as "Nacional".
-                        Mensagem.AppendFormat(" Ambiente de Emissão: {0} ", If(.DefaultView.Fields("AmbienteEmissao_nfse").Value = 0, "0 - Próprio", "1 - Nacional"))
+                        ' Only 0 or a missing NFSe row prints as "Próprio". Any other stored value prints as "Nacional".
+                        Mensagem.AppendFormat(" Ambiente de Emissão: {0} ", If(IsDBNull(.DefaultView.Fields("AmbienteEmissao_nfse").Value) OrElse .DefaultView.Fields("AmbienteEmissao_nfse").Value = 0, "0 - Próprio", "1 - Nacional"))
                         Mensagem.AppendLine("")
                     End If
 
