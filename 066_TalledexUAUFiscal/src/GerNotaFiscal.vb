@@ -234,7 +234,7 @@ Partial Public Class GerNotaFiscal
             _itrc.CommitTransaction()
 
         Catch ex As Exception
-            _itrc.RollbackTransaction()
+            If _itrc IsNot Nothing Then _itrc.RollbackTransaction()
             Throw
         End Try
 
@@ -269,7 +269,7 @@ Partial Public Class GerNotaFiscal
             'Cometemos a transacao
             _itrc.CommitTransaction()
         Catch ex As Exception
-            _itrc.RollbackTransaction()
+            If _itrc IsNot Nothing Then _itrc.RollbackTransaction()
             Throw
         End Try
 
@@ -534,7 +534,7 @@ Partial Public Class GerNotaFiscal
             loteNfe.Insert(rst)
             _itrc.CommitTransaction()
         Catch ex As Exception
-            _itrc.RollbackTransaction()
+            If _itrc IsNot Nothing Then _itrc.RollbackTransaction()
             'Throw a exception the function that calls this method
             Throw
         End Try
