@@ -451,7 +451,9 @@ Partial Public Class GerNotaFiscalEntrada
             End While
             ' The summing pass leaves the cursor at EOF. It must be rewound before items are
             ' built.
-            rsdItensProcesso.MoveFirst()
+            If Not rsdItensProcesso.BOF Then
+                rsdItensProcesso.MoveFirst()
+            End If
 
             ' The loop is driven by RecordCount, not EOF, because i must identify the last
             ' item. RecordCount must be a real count here. ADO reports -1 for cursors that
@@ -512,7 +514,6 @@ Partial Public Class GerNotaFiscalEntrada
                             Else
                                 .SetColumnNullBase(.ColumnNames.STPis_infe)
                             End If
-                            .STPis_infe = rsdAplicaProdInsumo.Fields("CodPIS").Value & ""
                             .DescricaoPis_st = rsdAplicaProdInsumo.Fields("Descr_STPIS").Value & ""
 
                             .STCofins_infe = rsdAplicaProdInsumo.Fields("CodCofins").Value & ""
