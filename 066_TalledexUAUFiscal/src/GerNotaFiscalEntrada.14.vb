@@ -207,55 +207,55 @@ Partial Public Class GerNotaFiscalEntrada
                 .ValBaseICMSSub_infep = 0
                 .ValICMSSub_infep = 0
                 .PorcICMSSub_infep = 0
-                If rstAplicacao.Fields("NumSTPIS").Value & "" = "" Then
+                If CampoAplicacao(rstAplicacao, "NumSTPIS") & "" = "" Then
                     .SetColumnNullBase(.ColumnNames().NumSTPis_infep)
                 Else
                     .NumSTPis_infep = rstAplicacao.Fields("NumSTPIS").Value
                 End If
 
-                If rstAplicacao.Fields("CodPIS").Value & "" = "" Then
+                If CampoAplicacao(rstAplicacao, "CodPIS") & "" = "" Then
                     .SetColumnNullBase(.ColumnNames().STPis_infep)
                 Else
                     .STPis_infep = rstAplicacao.Fields("CodPIS").Value
                 End If
 
-                .DescricaoPis_st = rstAplicacao.Fields("Descr_STPIS").Value & ""
+                .DescricaoPis_st = CampoAplicacao(rstAplicacao, "Descr_STPIS") & ""
 
-                If (rstAplicacao.Fields("NumSTCofins").Value & "") = "" Then
+                If (CampoAplicacao(rstAplicacao, "NumSTCofins") & "") = "" Then
                     .SetColumnNullBase(.ColumnNames().NumSTCofins_infep)
                 Else
                     .NumSTCofins_infep = rstAplicacao.Fields("NumSTCofins").Value
                 End If
 
-                If (rstAplicacao.Fields("CodCofins").Value & "") = "" Then
+                If (CampoAplicacao(rstAplicacao, "CodCofins") & "") = "" Then
                     .SetColumnNullBase(.ColumnNames().STCofins_infep)
                 Else
                     .STCofins_infep = rstAplicacao.Fields("CodCofins").Value
                 End If
 
-                .DescricaoCofins_st = rstAplicacao.Fields("Descr_STCofins").Value & ""
+                .DescricaoCofins_st = CampoAplicacao(rstAplicacao, "Descr_STCofins") & ""
 
-                .Tipo_infep = rstAplicacao.Fields("TipoCredito_api").Value & ""
+                .Tipo_infep = CampoAplicacao(rstAplicacao, "TipoCredito_api") & ""
                 ' PIS and COFINS bases use the process quantity times the original unit value, not
                 ' ValTotProd_infep, so the direct-billing deduction does not lower them. With 4 ×
                 ' 100 and a 40 deduction, the base stays 400 while the product total is 360.
                 .ValBasePisCredito_infep = dtItensProc.DefaultView.Fields("QtdeProc_Item").Value * dtItensProc.DefaultView.Fields("ValUnitProc_Item").Value
-                .PorcPisCredito_infep = Double.Parse(rstAplicacao.Fields("PorcPIS").Value)
+                .PorcPisCredito_infep = If(rstAplicacao.EOF, 0, Double.Parse(rstAplicacao.Fields("PorcPIS").Value))
                 .ValPisCredito_infep = (.ValBasePisCredito_infep * (.PorcPisCredito_infep / 100))
 
                 .ValBaseCofinsCredito_infep = dtItensProc.DefaultView.Fields("QtdeProc_Item").Value * dtItensProc.DefaultView.Fields("ValUnitProc_Item").Value
-                .PorcCofinsCredito_infep = Double.Parse(rstAplicacao.Fields("PorcCofins").Value)
+                .PorcCofinsCredito_infep = If(rstAplicacao.EOF, 0, Double.Parse(rstAplicacao.Fields("PorcCofins").Value))
                 .ValCofinsCredito_infep = (.ValBaseCofinsCredito_infep * (.PorcCofinsCredito_infep / 100))
 
-                If rstAplicacao.Fields("NaturezaCredito_api").Value & "" = "" Then
+                If CampoAplicacao(rstAplicacao, "NaturezaCredito_api") & "" = "" Then
                     .SetColumnNullBase(.ColumnNames().NaturezaCredito_infep)
                 Else
                     .NaturezaCredito_infep = rstAplicacao.Fields("NaturezaCredito_api").Value
                 End If
 
-                .DescricaoIcms_st = rstAplicacao.Fields("Descr_STICMS").Value & ""
+                .DescricaoIcms_st = CampoAplicacao(rstAplicacao, "Descr_STICMS") & ""
 
-                If (rstAplicacao.Fields("NumSTIcms_api").Value & "") = "" Then
+                If (CampoAplicacao(rstAplicacao, "NumSTIcms_api") & "") = "" Then
                     .SetColumnNullBase(.ColumnNames().NumSTIcms_infep)
                 Else
                     .NumSTIcms_infep = rstAplicacao.Fields("NumSTIcms_api").Value
@@ -264,7 +264,7 @@ Partial Public Class GerNotaFiscalEntrada
                 .CodigoEAN_infep = ""
 
                 ' A modality of 0 is treated the same as an empty one and stored as null.
-                If (rstAplicacao.Fields("ModalidadeBaseICMS_api").Value & "") = "" OrElse
+                If (CampoAplicacao(rstAplicacao, "ModalidadeBaseICMS_api") & "") = "" OrElse
                    (rstAplicacao.Fields("ModalidadeBaseICMS_api").Value = 0) Then
                     .SetColumnNullBase(.ColumnNames().ModalidadeBaseICMS_infep)
                 Else
@@ -272,7 +272,7 @@ Partial Public Class GerNotaFiscalEntrada
                 End If
 
                 ' A modality of 0 is treated the same as an empty one and stored as null.
-                If (rstAplicacao.Fields("ModalidadeBaseICMSST_api").Value & "") = "" OrElse
+                If (CampoAplicacao(rstAplicacao, "ModalidadeBaseICMSST_api") & "") = "" OrElse
                    (rstAplicacao.Fields("ModalidadeBaseICMSST_api").Value = 0) Then
                     .SetColumnNullBase(.ColumnNames().ModalidadeBaseICMSSub_infep)
                 Else
@@ -282,32 +282,32 @@ Partial Public Class GerNotaFiscalEntrada
                 .PorcMargemICMSSub_infep = 0
                 .PorcReducICMSSub_infep = 0
 
-                If rstAplicacao.Fields("CodIPI").Value & "" = "" Then
+                If CampoAplicacao(rstAplicacao, "CodIPI") & "" = "" Then
                     .SetColumnNullBase(.ColumnNames().StIPI_infep)
                 Else
                     .StIPI_infep = rstAplicacao.Fields("CodIPI").Value
                 End If
 
-                If (rstAplicacao.Fields("MotivoDesoneracaoICMS_api").Value & "") = "" Then
+                If (CampoAplicacao(rstAplicacao, "MotivoDesoneracaoICMS_api") & "") = "" Then
                     .SetColumnNullBase(.ColumnNames().MotivoDesoneracaoICMS_infep)
                 Else
                     .MotivoDesoneracaoICMS_infep = rstAplicacao.Fields("MotivoDesoneracaoICMS_api").Value
                 End If
 
-                If (rstAplicacao.Fields("CodNatOper_api").Value & "") = "" Then
+                If (CampoAplicacao(rstAplicacao, "CodNatOper_api") & "") = "" Then
                     .SetColumnNullBase(.ColumnNames().CodNatOper_infep)
                 Else
                     .CodNatOper_infep = rstAplicacao.Fields("CodNatOper_api").Value
                 End If
-                .Descr_nop = rstAplicacao.Fields("Descr_nop").Value & ""
+                .Descr_nop = CampoAplicacao(rstAplicacao, "Descr_nop") & ""
 
-                If (rstAplicacao.Fields("NumSTIpi_api").Value & "") = "" Then
+                If (CampoAplicacao(rstAplicacao, "NumSTIpi_api") & "") = "" Then
                     .SetColumnNullBase(.ColumnNames().NumSTIpi_infep)
                 Else
                     .NumSTIpi_infep = rstAplicacao.Fields("NumSTIpi_api").Value
                 End If
 
-                .DescricaoIPI_st = rstAplicacao.Fields("Descr_STIPI").Value & ""
+                .DescricaoIPI_st = CampoAplicacao(rstAplicacao, "Descr_STIPI") & ""
 
                 ' Zero means no application was resolved, so the column is stored as null instead
                 ' of 0.
@@ -317,10 +317,10 @@ Partial Public Class GerNotaFiscalEntrada
                     .NumApi_infep = numApi
                 End If
 
-                .Descr_api = rstAplicacao.Fields("Descr_api").Value & ""
+                .Descr_api = CampoAplicacao(rstAplicacao, "Descr_api") & ""
                 .SetColumnNullBase(.ColumnNames().CEST_infep)
 
-                If (rstAplicacao.Fields("OrigemProduto_api").Value & "") = "" Then
+                If (CampoAplicacao(rstAplicacao, "OrigemProduto_api") & "") = "" Then
                     .SetColumnNullBase(.ColumnNames().OrigemProduto_infep)
                 Else
                     .OrigemProduto_infep = rstAplicacao.Fields("OrigemProduto_api").Value
@@ -356,7 +356,7 @@ Partial Public Class GerNotaFiscalEntrada
                 ' CBS and IBS rates are looked up only when the tax classification requires
                 ' taxation. Otherwise all three rates are zero. Rates are chosen by the invoice
                 ' date, passed as dd/MM/yyyy text.
-                If GerReformaTributaria.ConsultarExigeTributacaoPorClassTrib(Dbl(rstAplicacao.Fields("NumClassTrib_api").Value)) Then
+                If GerReformaTributaria.ConsultarExigeTributacaoPorClassTrib(Dbl(CampoAplicacao(rstAplicacao, "NumClassTrib_api"))) Then
                     .PorcCBS_infep = GerReformaTributaria.RetornaAliquotaCBSPorDataNF(DTONFEntrada.infoNotasFiscaisEnt.DataSaiEnt_nfe.ToString("dd/MM/yyyy"))
                     .PorcIBSUF_infep = 0
                     .PorcIBSMunicipio_infep = 0
@@ -394,7 +394,7 @@ Partial Public Class GerNotaFiscalEntrada
                 infos.AliquotaIBSMunicipio = .PorcIBSMunicipio_infep
                 infos.PercentualReducaoCBS = .PorcentReducaoCBS_infep
                 infos.PercentualReducaoIBS = .PorcentReducaoIBS_infep
-                infos.NumClassTrib = Dbl(rstAplicacao.Fields("NumClassTrib_api").Value)
+                infos.NumClassTrib = Dbl(CampoAplicacao(rstAplicacao, "NumClassTrib_api"))
 
                 ' Base, effective rates and CBS/IBS amounts are all taken from the calculator
                 ' result, which applies the reduction percentages read from the application.
@@ -416,6 +416,11 @@ Partial Public Class GerNotaFiscalEntrada
         Loop
 
     End Sub
+
+    Private Function CampoAplicacao(rstAplicacao As UAUADODB.Recordset, nomeCampo As String) As Object
+        If rstAplicacao.EOF Then Return DBNull.Value
+        Return rstAplicacao.Fields(nomeCampo).Value
+    End Function
 
 #End Region
 
