@@ -113,7 +113,7 @@ Partial Public Class GerNotaFiscalEntrada
 				' Every rate, base percentage, tax number and flag used in this branch comes
 				' from this one settings object. It is keyed by company, supplier, service
 				' code, supplier city, invoice city and person type.
-				objConfigImpostosCodigoServico = objGerCodigoServicos.BuscaConfiguracaoImpostosCodigoServicoFiscal(DTONFEntrada.infoNotasFiscaisEnt.Empresa_nfe, DTONFEntrada.infoNotasFiscaisEnt.CodPes_nfe, DTONFEntrada.infoNotasFiscaisEnt.NumCsf_nfe, CInt(objPessoas.DefaultView.Fields("CodigoCidade").Value), CInt(IIf(strCodigoCidadeNF = "", -1, Integer.Parse(strCodigoCidadeNF))), TipoNotaFiscais.Entrada, objPessoas.DefaultView.Fields("TipoPes").Value, "", "")
+				objConfigImpostosCodigoServico = objGerCodigoServicos.BuscaConfiguracaoImpostosCodigoServicoFiscal(DTONFEntrada.infoNotasFiscaisEnt.Empresa_nfe, DTONFEntrada.infoNotasFiscaisEnt.CodPes_nfe, DTONFEntrada.infoNotasFiscaisEnt.NumCsf_nfe, CInt(objPessoas.DefaultView.Fields("CodigoCidade").Value), CInt(If(strCodigoCidadeNF = "", -1, Integer.Parse(strCodigoCidadeNF))), TipoNotaFiscais.Entrada, objPessoas.DefaultView.Fields("TipoPes").Value, "", "")
 
 				'** Busca o valor mínimo de tributação de cada imposto da configuração da empresa, para servicos.
 				vValorMinimoISS = camposNotaFiscal.NFPreencherValorMinimoDosImpostos(DTONFEntrada.infoNotasFiscaisEnt.Empresa_nfe, 6)
