@@ -108,12 +108,14 @@ Partial Public Class GerNotaFiscalEntrada
                     dblPercIsento = ArredN(DtoNotaFiscalEntrada.RetornarListaItensProduto(i).ValIsenta_infep / (DtoNotaFiscalEntrada.RetornarListaItensProduto(i).ValIsenta_infep + DtoNotaFiscalEntrada.RetornarListaItensProduto(i).ValOutras_infep), 2)
                 Else
                     dblPercOutras = 1
+                    dblPercIsento = 0
                 End If
                 If DtoNotaFiscalEntrada.RetornarListaItensProduto(i).ValIsentaIPI_infep + DtoNotaFiscalEntrada.RetornarListaItensProduto(i).ValOutrasIPI_infep > 0 Then
                     dblPercOutrasIPI = ArredN(DtoNotaFiscalEntrada.RetornarListaItensProduto(i).ValOutrasIPI_infep / (DtoNotaFiscalEntrada.RetornarListaItensProduto(i).ValIsentaIPI_infep + DtoNotaFiscalEntrada.RetornarListaItensProduto(i).ValOutrasIPI_infep), 2)
                     dblPercIsentoIPI = ArredN(DtoNotaFiscalEntrada.RetornarListaItensProduto(i).ValIsentaIPI_infep / (DtoNotaFiscalEntrada.RetornarListaItensProduto(i).ValIsentaIPI_infep + DtoNotaFiscalEntrada.RetornarListaItensProduto(i).ValOutrasIPI_infep), 2)
                 Else
                     dblPercOutrasIPI = 1
+                    dblPercIsentoIPI = 0
                 End If
 
                 dblValTotFrete = 0
