@@ -338,6 +338,7 @@ Partial Public Class GerNotaFiscalEntrada
                         ' also pick the Save and the totals insert below.
                         If NotaFiscalInfo.NotaFiscalPossuiISSQN Then
                             ItensNotaFiscalEntServicoXMLInfo = New Repositorio.ItensNotaFiscalEntServicoXMLInfo
+                            ItensNotaFiscalEntServicoXMLInfo.Identificador_infes = x + 1
                             ItensNotaFiscalEntServicoXMLInfo.IdentificadorNFe_infes = NotaFiscalEntXML.Identificador_nfe
                             ItensNotaFiscalEntServicoXMLInfo.DescrServ_infep = NotaFiscalInfo.NotaFiscalItem(x).ItemNotaFiscalDescrProd_infep
                             ItensNotaFiscalEntServicoXMLInfo.Qtde_infep = NotaFiscalInfo.NotaFiscalItem(x).ItemNotaFiscalQtde_infepCom
