@@ -115,6 +115,7 @@ Partial Public Class GerNotaFiscalEntrada
                                      )
 
                 mgr.CommitTransaction()
+                mgr = Nothing
 
                 objDadosRetorno.Sucesso = True
                 status_ChaveNFe = EnumStatusChaveNFe.Importada
@@ -122,12 +123,17 @@ Partial Public Class GerNotaFiscalEntrada
                 gerProcPagamento.AtualizarInfoChaveNFeStatus(empresa, obra, processo, chaveNFe, status_ChaveNFe, "", usuario)
             Else
                 mgr.RollbackTransaction()
+                mgr = Nothing
                 gerProcPagamento.AtualizarInfoChaveNFeStatus(empresa, obra, processo, chaveNFe, status_ChaveNFe, objDadosRetorno.Mensagem, usuario)
             End If
 
             Return objDadosRetorno
 
         Catch ex As Exception
+            If mgr IsNot Nothing Then
+                mgr.RollbackTransaction()
+                gerProcPagamento.AtualizarInfoChaveNFeStatus(empresa, obra, processo, chaveNFe, status_ChaveNFe, ex.Message, usuario)
+            End If
             Throw
         End Try
     End Function
