@@ -70,6 +70,7 @@ Partial Public Class GerNotaFiscalEntrada
                     reposItensNota = ConsultaItensNotaFiscalEnt(DTONotaFiscalEntrada.infoNotasFiscaisEnt.Empresa_nfe, DTONotaFiscalEntrada.infoNotasFiscaisEnt.Num_nfe)
                     ' Each stored service item is copied into the DTO list, and its value is added
                     ' to ValorTotNota_nfe.
+                    DTONotaFiscalEntrada.infoNotasFiscaisEnt.ValorTotNota_nfe = 0
                     Do While reposItensNota.DefaultView.EOF = False
                         Dim itemServico As New ItensNotaFiscalEntInfoExt
                         With itemServico
@@ -99,8 +100,8 @@ Partial Public Class GerNotaFiscalEntrada
                             .CFOP_infe = reposItensNota.CFOP_infe
                         End With
 
-                        ' The item value is added to whatever total the DTO already holds, so
-                        ' items of 100 and 50 raise it by 150 rather than setting it to 150.
+                        ' The item value is added to the total, which starts at zero, so
+                        ' items of 100 and 50 set it to 150.
                         DTONotaFiscalEntrada.infoNotasFiscaisEnt.ValorTotNota_nfe += itemServico.Valor_Infe
                         DTONotaFiscalEntrada.RetornarListaItensServico.Add(itemServico)
 
@@ -227,7 +228,7 @@ Partial Public Class GerNotaFiscalEntrada
                 Return mensErro
             End If
 
-            If IsNothing(parcela) Then
+            If parcela = 0 Then
                 If Not processoPagto.ConsultarNotFiscProc(empresa, obra, numeroProcesso).DefaultView.EOF Then
                     mensErro = "O processo informado já possui um documento fiscal vinculado."
                     Return mensErro
