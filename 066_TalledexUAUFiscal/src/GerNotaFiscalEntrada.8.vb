@@ -232,9 +232,9 @@ Partial Public Class GerNotaFiscalEntrada
             NotaFiscalEntrada.NotaFiscalEntTotalServico.ValIBSUF_nfets = infoNotaFiscalEntTotalServico.ValIBSUF_nfets
             NotaFiscalEntrada.NotaFiscalEntTotalServico.ValIBSMunicipio_nfets = infoNotaFiscalEntTotalServico.ValIBSMunicipio_nfets
 
-            NotaFiscalEntrada.NotaFiscalEntTotalServico.CodImpostoCBS_nfets = infoNotaFiscalEntTotalServico.CodImpostoCBS_nfets
-            NotaFiscalEntrada.NotaFiscalEntTotalServico.CodImpostoIBSUF_nfets = infoNotaFiscalEntTotalServico.CodImpostoIBSUF_nfets
-            NotaFiscalEntrada.NotaFiscalEntTotalServico.CodImpostoIBSMun_nfets = infoNotaFiscalEntTotalServico.CodImpostoIBSMun_nfets
+            If Not String.IsNullOrEmpty(infoNotaFiscalEntTotalServico.CodImpostoCBS_nfets) Then NotaFiscalEntrada.NotaFiscalEntTotalServico.CodImpostoCBS_nfets = infoNotaFiscalEntTotalServico.CodImpostoCBS_nfets
+            If Not String.IsNullOrEmpty(infoNotaFiscalEntTotalServico.CodImpostoIBSUF_nfets) Then NotaFiscalEntrada.NotaFiscalEntTotalServico.CodImpostoIBSUF_nfets = infoNotaFiscalEntTotalServico.CodImpostoIBSUF_nfets
+            If Not String.IsNullOrEmpty(infoNotaFiscalEntTotalServico.CodImpostoIBSMun_nfets) Then NotaFiscalEntrada.NotaFiscalEntTotalServico.CodImpostoIBSMun_nfets = infoNotaFiscalEntTotalServico.CodImpostoIBSMun_nfets
 
             ' The flags that mark a difference against the XML, one per tax, are copied directly
             ' with no null test.
