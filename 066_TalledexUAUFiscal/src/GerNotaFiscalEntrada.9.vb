@@ -219,12 +219,12 @@ Partial Public Class GerNotaFiscalEntrada
                 infep.CSOSN_infep = ItemProduto.CSOSN_infep
             End If
             If String.IsNullOrEmpty(ItemProduto.PorcCreditoSimplesNacional_infep) Then
-                infep.SetColumnNullBase(infep.PorcCreditoSimplesNacional_infep)
+                infep.SetColumnNullBase(infep.ColumnNames.PorcCreditoSimplesNacional_infep)
             Else
                 infep.PorcCreditoSimplesNacional_infep = ItemProduto.PorcCreditoSimplesNacional_infep
             End If
             If String.IsNullOrEmpty(ItemProduto.ValCreditoSimplesNacional_infep) Then
-                infep.SetColumnNullBase(infep.ValCreditoSimplesNacional_infep)
+                infep.SetColumnNullBase(infep.ColumnNames.ValCreditoSimplesNacional_infep)
             Else
                 infep.ValCreditoSimplesNacional_infep = ItemProduto.ValCreditoSimplesNacional_infep
             End If
