@@ -308,10 +308,12 @@ Partial Public Class GerNotaFiscalEntrada
             ' for a new invoice is the number generated above.
             TraduzirDTOObsLancFiscal(DTONotaFiscalEntrada, NotaFiscalEntrada)
 
-            ' Without validation, resultadoGravacao stays as created and is returned, and the
+            ' Without validation, resultadoGravacao is marked successful and returned, and the
             ' save below runs regardless.
             If ValidaNF Then
                 resultadoGravacao = NotaFiscalEntrada.EstaValida(UsuarioLogado)
+            Else
+                resultadoGravacao.Sucesso = True
             End If
 
             ' When validation fails, nothing is saved, the XML status is unchanged, and the
