@@ -71,7 +71,7 @@ Imports System.Text
 				.Where.Configuracao_cfg.Value = "wdataproclancfiscal"
 				.Query.Load()
 
-				Return IIf(.DefaultView.EOF = False, .DefaultView.Fields("Valor_cfg").Value, String.Empty)
+				Return If(.DefaultView.EOF = False, .DefaultView.Fields("Valor_cfg").Value, String.Empty)
 			End With
 		Catch ex As Exception
 			Throw
