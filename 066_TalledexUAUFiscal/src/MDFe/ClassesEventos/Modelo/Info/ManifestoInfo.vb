@@ -180,12 +180,12 @@ Public Class ManifestoInfo
 
         If (SeVazio()) Then Return Nothing
 
-        ' Both the cargo value and the weight go through the same "0.0" pattern.
+        ' The cargo value uses two decimal places and the weight uses four.
         Return New TMDFeInfMDFeTot(True) With {
         .qNFe = GetValue("TotalNFe_me"),
-        .vCarga = MDFeUtil.FormatarNumeroPadrao(GetValue("ValorTotalMDFe_me"), "0.0"),
+        .vCarga = MDFeUtil.FormatarNumeroPadrao(GetValue("ValorTotalMDFe_me"), "0.00"),
         .cUnid = GetValue("CodigoUnidadeMedida_me"),
-        .qCarga = MDFeUtil.FormatarNumeroPadrao(GetValue("PesoTotalCarga_me"), "0.0")
+        .qCarga = MDFeUtil.FormatarNumeroPadrao(GetValue("PesoTotalCarga_me"), "0.0000")
         }
 
 
