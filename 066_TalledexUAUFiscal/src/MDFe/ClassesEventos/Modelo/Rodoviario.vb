@@ -217,7 +217,7 @@ Namespace MDFe.ClassesEventos.Modelo
                         valePedDisp.CPFPg = valePedDispTab.Fields("DocumentoPagador_mevp").Value
                     End If
                     MDFeUtil.PreencherValor(valePedDisp, "nCompra", valePedDispTab.Fields("NumeroComprovante_mevp").Value)
-                    valePedDisp.vValePed = MDFeUtil.FormatarNumeroPadrao(valePedDispTab.Fields("ValorValePedagio_mevp").Value, "0.0")
+                    valePedDisp.vValePed = MDFeUtil.FormatarNumeroPadrao(valePedDispTab.Fields("ValorValePedagio_mevp").Value, "0.00")
                     valePedDisp.tpValePed = MDFeUtil.ConverteTipoValePed(valePedDispTab.Fields("TipoValePedagio_mevp").Value)
                     listaValePedDisp.Add(valePedDisp)
                     valePedDispTab.MoveNext()
