@@ -269,6 +269,7 @@ Namespace MDFe.Comunicacao.Classes.v3_0_0.ConsultaSituacao.RetornoConsulta
 			Me.versaoSpecified = specified
 		End Sub
 
+		<System.Xml.Serialization.XmlAnyElement()>
 		Public Property Any As System.Xml.XmlElement
 			Get
 				Return Me._Any
@@ -325,6 +326,7 @@ Namespace MDFe.Comunicacao.Classes.v3_0_0.ConsultaSituacao.RetornoConsulta
 			Me.versaoSpecified = specified
 		End Sub
 
+		<System.Xml.Serialization.XmlAnyElement()>
 		Public Property Any As System.Xml.XmlElement
 			Get
 				Return Me._Any
