@@ -288,9 +288,13 @@ Namespace MDFe.Comunicacao.Classes.v3_0_0.Evento.Pagamento
 		End Property
 
 		''' <summary>
-		''' Only itemSpecified decides whether item is written. itemElementName is a separate member
-		''' with its own flag.
+		''' Only itemSpecified decides whether item is written. itemElementName picks the tag it is
+		''' written under.
 		''' </summary>
+		<System.Xml.Serialization.XmlElementAttribute("CNPJ", GetType(String)), _
+		 System.Xml.Serialization.XmlElementAttribute("CPF", GetType(String)), _
+		 System.Xml.Serialization.XmlElementAttribute("idEstrangeiro", GetType(String)), _
+		 System.Xml.Serialization.XmlChoiceIdentifierAttribute("itemElementName")> _
 		Public Property item() As String
 			Get
 				Return Me._item
@@ -310,6 +314,7 @@ Namespace MDFe.Comunicacao.Classes.v3_0_0.Evento.Pagamento
 			End Set
 		End Property
 
+		<System.Xml.Serialization.XmlIgnoreAttribute()> _
 		Public Property itemElementName() As Enumeradores.ItemChoiceType6
 			Get
 				Return Me._itemElementName
