@@ -302,6 +302,7 @@ Namespace MDFe.Comunicacao.Classes.v3_0_0.Recepcao.RetornoEnvio
             Me.versaoSpecified = specified
         End Sub
 
+        <System.Xml.Serialization.XmlElementAttribute(GetType(Talledex.UAU.Fiscal.MDFe.Comunicacao.Classes.v3_0_0.Enumeradores.TAmb))> _
         Public Property tpAmb() As Object
             Get
                 Return Me._tpAmb
