@@ -108,6 +108,16 @@ Namespace MDFe.Comunicacao.Classes.v3_0_0.RecepcaoEvento.Envio
 			End Set
 		End Property
 		
+		<System.Xml.Serialization.XmlIgnoreAttribute()>  _
+		Public Property retEventoMDFeSpecified As Boolean
+			Get
+				Return Me._retEventoSpecified
+			End Get
+			Set
+				Me._retEventoSpecified = value
+			End Set
+		End Property
+		
 		<System.Xml.Serialization.XmlAttributeAttribute()>  _
 		Public Property versao As String
 			Get
