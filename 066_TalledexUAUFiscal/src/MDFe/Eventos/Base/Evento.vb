@@ -33,7 +33,7 @@ Namespace MDFe.Eventos.Base
         End Property
         Public ReadOnly Property Cancelamento As InfoEventoMDFe
             Get
-                Return New InfoEventoMDFe(2, "110111", "Informações De Encerramento", GetType(Cancelamento), Enumeradores.EnMDFeGerais.Cancelamento)
+                Return New InfoEventoMDFe(2, "110111", "Informações De Cancelamento", GetType(Cancelamento), Enumeradores.EnMDFeGerais.Cancelamento)
             End Get
         End Property
         Public Function listEvento() As String()
