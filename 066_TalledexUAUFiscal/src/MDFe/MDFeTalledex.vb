@@ -217,7 +217,7 @@ Namespace MDFe
                 Return True
 
             Catch ex As Exception
-                _MensagemGeral = ServicoMDFe.RelatorioExecucao.GetMensagens
+                If ServicoMDFe IsNot Nothing Then _MensagemGeral = ServicoMDFe.RelatorioExecucao.GetMensagens
                 Throw
             End Try
         End Function
