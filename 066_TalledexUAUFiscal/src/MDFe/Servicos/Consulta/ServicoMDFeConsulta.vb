@@ -90,7 +90,7 @@ Public MustInherit Class ServicoMDFeConsulta
 
         Catch ex As Exception
 
-            RelatorioExecucao.AddMessagem("Falha ao processar as informações do MDF-e. Empresa: " & InstanciaTransmissao.InfoManifesto.Empresa_me & ". Número do manifesto: " & InstanciaTransmissao.InfoManifesto.NumMDFe_me)
+            RelatorioExecucao.AddMessagem("Falha ao processar as informações do MDF-e. Empresa: " & info.Empresa_me & ". Número do manifesto: " & info.NumMDFe_me)
             RelatorioExecucao.AddMessagem("O erro encontrado foi:")
             RelatorioExecucao.AddMessagem("   " & ex.Message)
             If ex.InnerException IsNot Nothing Then
