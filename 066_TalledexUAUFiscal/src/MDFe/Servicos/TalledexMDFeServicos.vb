@@ -376,11 +376,12 @@ Namespace MDFe.Servicos
         End Sub
 
         ''' <summary>
-        ''' Needs InstanciaTransmissao set. An empty tituloErro falls back to the generic
-        ''' communication message, and an empty conteudoXml leaves out the XML section.
+        ''' Without InstanciaTransmissao the company and number line is left out. An empty
+        ''' tituloErro falls back to the generic communication message, and an empty conteudoXml
+        ''' leaves out the XML section.
         ''' </summary>
         Public Overridable Sub ReportarFalhaEnvio(ByVal conteudoXml As String, ByVal ex As Exception, Optional ByVal tituloErro As String = "")
-            RelatorioExecucao.AddMessagem("Falha ao enviar o MDF-e. Empresa: " & InstanciaTransmissao.InfoManifesto.Empresa_me & ". Número do MDF-e: " & InstanciaTransmissao.InfoManifesto.NumMDFe_me & ". Série: " & InstanciaTransmissao.InfoManifesto.Serie_me)
+            If InstanciaTransmissao IsNot Nothing Then RelatorioExecucao.AddMessagem("Falha ao enviar o MDF-e. Empresa: " & InstanciaTransmissao.InfoManifesto.Empresa_me & ". Número do MDF-e: " & InstanciaTransmissao.InfoManifesto.NumMDFe_me & ". Série: " & InstanciaTransmissao.InfoManifesto.Serie_me)
             RelatorioExecucao.AddMessagem("O erro retornado da solicitação foi:")
 
             RelatorioExecucao.AddMessagem("   " & ex.Message)

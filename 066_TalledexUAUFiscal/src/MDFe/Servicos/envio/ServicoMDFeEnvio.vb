@@ -83,7 +83,7 @@ Namespace MDFe.Servicos.envio
                 Return True
 
             Catch ex As Exception
-                ReportarFalhaEnvio(InstanciaTransmissao.DocumentoXML.OuterXml, ex, "Erro ao preparar para o envio.")
+                ReportarFalhaEnvio(If(InstanciaTransmissao IsNot Nothing AndAlso InstanciaTransmissao.DocumentoXML IsNot Nothing, InstanciaTransmissao.DocumentoXML.OuterXml, String.Empty), ex, "Erro ao preparar para o envio.")
                 Return False
             End Try
 
