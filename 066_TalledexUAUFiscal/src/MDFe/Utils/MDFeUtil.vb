@@ -109,7 +109,7 @@ Namespace MDFe.Utils
             If IsNothing(valor) OrElse TypeOf valor Is DBNull OrElse String.IsNullOrEmpty(valor) Then
                 Return valorPadrao
             ElseIf TypeOf valor Is Double OrElse TypeOf valor Is Integer Then
-                Return (CDbl(valor).ToString("F2"))
+                Return (CDbl(valor).ToString("F2", System.Globalization.CultureInfo.InvariantCulture))
             Else
 
                 valor = CStr(valor)
@@ -197,8 +197,8 @@ Namespace MDFe.Utils
         ''' <returns></returns>
         Public Shared Function RetornarBaseCNPJ(CNPJ As String) As String
             Dim _CNPJ As String = FormatarCNPJPadrao(CNPJ)
-            ' Only a result of exactly 14 characters is cut to its first 8.
-            If _CNPJ.Length = 14 Then Return _CNPJ.Substring(0, 8)
+            ' Only a result of exactly 14 characters, not counting the hyphen, is cut to its first 8.
+            If _CNPJ.Replace("-", "").Length = 14 Then Return _CNPJ.Substring(0, 8)
             Return _CNPJ
         End Function
 
