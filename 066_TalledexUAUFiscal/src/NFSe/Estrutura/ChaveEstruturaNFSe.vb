@@ -18,7 +18,7 @@ Namespace NFSe.Estrutura
 #Region " Propriedades "
         Public ReadOnly Property UFPrestador() As String
             Get
-                Return CType(CodigoIBGE, TCodUfIBGE).ToString().Replace("[", "").Replace("]", "")
+                Return CType(CodigoIBGE \ 100000, TCodUfIBGE).ToString().Replace("[", "").Replace("]", "")
             End Get
         End Property
 
