@@ -96,7 +96,6 @@ Namespace NFSe.Estrutura
             CarregarLocalPrestacaoServico()
             CarregarPessoaExtrangeira()
             CarregarNumRPSPrefeitura()
-            If CarregarDescricaoItensValue Then CarregarDescricaoRPS()
 
             CarregarChavesPrestadorServicos()
             CarregarCNPJPrestador()
@@ -110,6 +109,7 @@ Namespace NFSe.Estrutura
             CarregarCepEnderecoPrestador()
             CarregarUfEnderecoPrestador()
             CarregarCodigoIBGEEnderecoPrestador()
+            If CarregarDescricaoItensValue Then CarregarDescricaoRPS()
             CarregarCodigoNacaoEnderecoPrestador()
             CarregarChavesTomadorServicos()
             CarregarCNPJTomador()
