@@ -124,7 +124,7 @@ Namespace NFSe.Estrutura
 
         Private Sub CarregarEnderecoEmpresa()
             Dim ValorPadrao As String = ""
-            Dim Valor As Object = ValidarValor(MensagensServicosNFSe.Endereco_emp, ValorPadrao, True)
+            Dim Valor As Object = ValidarValor(MensagensServicosNFSe.Endereco_emp, ValorPadrao)
             If Not Valor = ValorPadrao Then
                 ' Any filled address field marks the whole address as specified. Endereco is not
                 ' created here, so these setters assume the Pessoa already holds one.
