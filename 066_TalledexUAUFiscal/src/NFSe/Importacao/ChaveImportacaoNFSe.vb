@@ -96,7 +96,7 @@ Namespace NFSe.Importacao
                     End If
                     ' The 18-character field is zero-padded. For example, "000012345678000190"
                     ' becomes "12345678000190".
-                    Me.CNPJFornecedorValue = Me.CNPJFornecedorValue.Substring(4)
+                    Me.CNPJFornecedorValue = Me.CNPJFornecedorValue.PadLeft(TAMANHO_CHAVE_FORNECEDOR, "0"c).Substring(4)
                 Case TAMANHO_CHAVE_NACIONAL
                     Me.CNPJFornecedorValue = ChaveAcessoNfse.Substring(TAMANHO_CHAVE_IBGE + TAMANHO_CHAVE_TIPO_FORNECEDOR, TAMANHO_CHAVE_FORNECEDOR_NACIONAL)
                     Me.NumeroNFSeValue = ChaveAcessoNfse.Substring(TAMANHO_CHAVE_IBGE + TAMANHO_CHAVE_TIPO_FORNECEDOR + TAMANHO_CHAVE_FORNECEDOR_NACIONAL, TAMANHO_CHAVE_NUMERO_NACIONAL)
