@@ -82,14 +82,15 @@ Public Class NFSeUAUDadosDetalhes
 
                 ' The date part is split on "-" and the time part on ":". The pieces are strings
                 ' and reach the Date constructor through VB's implicit string-to-integer
-                ' conversion.
+                ' conversion. A trailing zone marker or offset is cut off before the time split, and
+                ' a missing seconds part counts as 0.
                 dataNota = NFSeImportada.DtEmissao.Split("T"c)(0).Split("-"c)
-                horaNota = NFSeImportada.DtEmissao.Split("T"c)(1).Split(":"c)
+                horaNota = NFSeImportada.DtEmissao.Split("T"c)(1).Split("Z"c, "z"c, "+"c, "-"c)(0).Split(":"c)
 
                 ' Fractional seconds are dropped, not rounded: "2017-03-01T18:26:56.784" becomes
                 ' 2017-03-01 18:26:56. A piece that is not a number, or a part out of range, makes
                 ' this line throw instead of returning Date.MinValue.
-                Return New Date(dataNota(0), dataNota(1), dataNota(2), horaNota(0), horaNota(1), horaNota(2).Split("."c)(0))
+                Return New Date(dataNota(0), dataNota(1), dataNota(2), horaNota(0), horaNota(1), If(horaNota.Length > 2, horaNota(2).Split("."c)(0), "0"))
             End If
 
             Return Date.MinValue
@@ -112,9 +113,9 @@ Public Class NFSeUAUDadosDetalhes
                 Dim horaNota() As String
 
                 dataNota = NFSeImportada.DtEmissao.Split("T"c)(0).Split("-"c)
-                horaNota = NFSeImportada.DtEmissao.Split("T"c)(1).Split(":"c)
+                horaNota = NFSeImportada.DtEmissao.Split("T"c)(1).Split("Z"c, "z"c, "+"c, "-"c)(0).Split(":"c)
 
-                Return New Date(dataNota(0), dataNota(1), dataNota(2), horaNota(0), horaNota(1), horaNota(2).Split("."c)(0))
+                Return New Date(dataNota(0), dataNota(1), dataNota(2), horaNota(0), horaNota(1), If(horaNota.Length > 2, horaNota(2).Split("."c)(0), "0"))
             End If
 
             Return Date.MinValue
