@@ -76,7 +76,7 @@ Public Class NFSeUAUImportacao
             If NfNacional Then
 
                 NFEventosAcoes.onExecutarAcao("Analisando o schema do aquivo da NFS-e Nacional, Aguarde...")
-                resConv = ValidaSchemaNFSeNacional(ArquivoXML)
+                resConv = ValidaSchemaNFSeNacional(resConv.Resultado)
 
                 If Not resConv.Sucesso Then
                     notaFiscal.Sucesso = resConv.Sucesso
@@ -84,7 +84,7 @@ Public Class NFSeUAUImportacao
                     Return notaFiscal
                 End If
 
-                resConv = ProcessaXMLcXSLT(ArquivoXML, NFSeImportacao.ConversorNfseNacional)
+                resConv = ProcessaXMLcXSLT(resConv.Resultado, NFSeImportacao.ConversorNfseNacional)
 
                 If Not resConv.Sucesso Then
                     notaFiscal.Sucesso = resConv.Sucesso
