@@ -323,7 +323,7 @@ Namespace NFSe.Modelos
                 End If
 
                 'Natureza Tributação 
-                If Not _nota.NaturezaOperacaoSpecified OrElse _nota.NaturezaOperacao < 1 OrElse _nota.NaturezaOperacao > 6 Then
+                If Not _nota.NaturezaOperacaoSpecified OrElse _nota.NaturezaOperacao < 1 OrElse _nota.NaturezaOperacao > 7 Then
                     _mensagens.MensagemPendenciaAdd( _
                                Estrutura.MensagensNFSe.MensagensServicosNFSe.NaturezaOperacao_nfse)
                 End If
