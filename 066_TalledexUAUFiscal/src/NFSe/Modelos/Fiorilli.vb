@@ -208,7 +208,7 @@ Namespace NFSe.Modelos
                     GerRps.InfDeclaracaoPrestacaoServico.Servico.CodigoMunicipio = NFS1.CodigoIBGEServico
                     ' Pads the country code to four digits, so 55 is sent as "0055".
                     GerRps.InfDeclaracaoPrestacaoServico.Servico.CodigoPais = Format(CInt(NFS1.CodigoPais), "0000")
-                    ' Validation accepts only natureza values 1 to 6, so the conversion to a
+                    ' Validation accepts only natureza values 1 to 7, so the conversion to a
                     ' signed byte cannot overflow.
                     GerRps.InfDeclaracaoPrestacaoServico.Servico.ExigibilidadeISS = CSByte(NFS1.NaturezaOperacao)
                     ' The incidence municipality is the service location code; for a foreign note
@@ -354,6 +354,7 @@ Namespace NFSe.Modelos
                     ' Each issued note in the synchronous reply becomes its own DadosRetorno entry
                     ' with TipoEnvio 1; a new instance is created after each Add so the entries
                     ' stay separate.
+                    itemRetorno = New Talledex.DadosRetorno
                     For Each nota As tcCompNfse In ServicoRetornoLote.ListaNfse.CompNfse
                         '**  Gravando as informações de retorno do servidor
                         itemRetorno.NumeroNF = nota.Nfse.InfNfse.Numero
@@ -1079,9 +1080,9 @@ Namespace NFSe.Modelos
                     End If
                 End With
 
-                ' Accepts natureza 1 to 6, type 1 to 3 and status 0 or 1; values outside these
+                ' Accepts natureza 1 to 7, type 1 to 3 and status 0 or 1; values outside these
                 ' ranges become pending messages.
-                If Not NFS.NaturezaOperacaoSpecified OrElse NFS.NaturezaOperacao < 1 OrElse NFS.NaturezaOperacao > 6 Then
+                If Not NFS.NaturezaOperacaoSpecified OrElse NFS.NaturezaOperacao < 1 OrElse NFS.NaturezaOperacao > 7 Then
                     nota.MensagemPendenciaAdd(MensagensNFSe.MensagensServicosNFSe.NaturezaOperacao_nfse)
                 End If
                 If Not NFS.TipoSpecified OrElse NFS.Tipo < 1 OrElse NFS.Tipo > 3 Then
