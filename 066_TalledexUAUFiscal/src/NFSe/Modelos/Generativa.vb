@@ -130,7 +130,7 @@ Public MustInherit Class Generativa
             Dim SomaTributos As Double = 0
             Dim TotalISSRetido As Double = 0
 
-            ReDim ServicoEnvioLote.SDTRPS.Reg20(0 To TalledexServicos.Item(0).EnviarLoteRPS.QuantidadeRPS)
+            ReDim ServicoEnvioLote.SDTRPS.Reg20(0 To TalledexServicos.Item(0).EnviarLoteRPS.QuantidadeRPS - 1)
             Dim icont As Integer = 0
             For Each NotaFiscal As NotaFiscal In TalledexServicos.Item(0).EnviarLoteRPS.ListaRps
                 ServicoEnvioLote.SDTRPS.Reg20(icont) = New WsGenererativa.Sdt_ProcessarpsInSDTRPSReg20Item
@@ -243,7 +243,7 @@ Public MustInherit Class Generativa
                 ' other misplaces the entries. When no tax is above zero, Reg30 is not allocated
                 ' and the second pass writes nothing.
                 If TotalTributos > 0 Then
-                    ReDim ServicoEnvioLote.SDTRPS.Reg20(icont).Reg30(TotalTributos)
+                    ReDim ServicoEnvioLote.SDTRPS.Reg20(icont).Reg30(TotalTributos - 1)
                     TotalReg30 += TotalTributos
                 End If
 
@@ -359,9 +359,8 @@ Public MustInherit Class Generativa
             ArquivoXMLDadosRetorno.Add(XML.Serializar(ServicoRetornoLote))
 
             Dim DadoRetorno As New DadosRetorno()
-            ' A protocol means the city took the lot for later processing. ErrosSpecified is set
-            ' only in this branch, so the city's Messages are copied as errors only when a
-            ' protocol came back.
+            ' A protocol means the city took the lot for later processing. Without a protocol,
+            ' the city's Messages are copied as errors and the lot is reported as rejected.
             If Not ServicoRetornoLote.Protocolo Is Nothing Then
                 DadoRetorno.Protocolo = ServicoRetornoLote.Protocolo
                 DadoRetorno.TipoEnvio = 0
@@ -369,6 +368,9 @@ Public MustInherit Class Generativa
 
                 TalledexServicos.Item(0).Retorno.Informacoes.Add(DadoRetorno)
                 TalledexServicos.Item(0).Retorno.InformacoesSpecified = True
+                TalledexServicos.Item(0).RetornoSpecified = True
+                TalledexServicos.Item(0).Retorno.ErrosSpecified = True
+            ElseIf Not ServicoRetornoLote.Messages Is Nothing Then
                 TalledexServicos.Item(0).RetornoSpecified = True
                 TalledexServicos.Item(0).Retorno.ErrosSpecified = True
             End If
@@ -393,6 +395,15 @@ Public MustInherit Class Generativa
                         If Erro.NotaFiscal.NumeroRPSSpecified Then MensagensServicos.MensagemObservacaoAdd("Número da RPS que ocorreu o erro: " & Erro.NotaFiscal.NumeroRPS)
                     End If
                 Next
+            End If
+
+            If ServicoRetornoLote.Protocolo Is Nothing AndAlso Not ServicoRetornoLote.Messages Is Nothing Then
+                GetNotaFiscal.GravarMensagemRetornoPrefeitura(TalledexServicos.Item(0).EnviarLoteRPS.NumeroControle, MensagensServicos.MensagemObservacao, Date.Now)
+                For Each Erro As Mensagens In TalledexServicos.Item(0).Retorno.Erros
+                    MensagensServicos.MensagemPendenciaAdd(Erro.Codigo & " - " & Erro.Descricao)
+                Next
+                EventosNFSe.onPendenciasExecucao(MensagensServicos.MensagemPendencia)
+                Return False
             End If
 
             'Quando o retorno for de um Envio de lotes verifica se as notas foram aceitas pela prefeitura e atualiza o número da RPS
@@ -981,9 +992,9 @@ Public MustInherit Class Generativa
 
     Public ReadOnly Property EmHomologacao As Boolean Implements IWebServerNFSe.EmHomologacao
         Get
-            ' Always returns True, whatever NFSeHomologando was passed to the constructor; that
-            ' flag is kept in EmHomologacaoValue.
-            Return True
+            ' Returns the NFSeHomologando flag passed to the constructor, kept in
+            ' EmHomologacaoValue.
+            Return EmHomologacaoValue
         End Get
     End Property
 
