@@ -50,7 +50,7 @@ MustInherit Class GinfesProducao
             EventosNFSe.onExecutarAcao("Enviando o arquivo para a prefeitura " & NomeMunicipio & ". Aguarde...", TotalExecucoes)
 
             ' Only the first prepared XML is sent.
-            ArquivoXMLDadosRetorno.Add(AdaptacaoArquivoRetorno(WebService.CancelarNfseV3(CabecarioXMLGinfes(), ArquivoXMLDadosEnvio(0))))
+            ArquivoXMLDadosRetorno.Add(AdaptacaoArquivoRetorno(WebServiceProducao.CancelarNfseV3(CabecarioXMLGinfes(), ArquivoXMLDadosEnvio(0))))
         Catch emErroWebService As Exception
             MensagensServicos.MensagemPendenciaAdd(Estrutura.MensagensNFSe.MensagensServicosNFSe.PendenciaWebService)
             MensagensServicos.MensagemPendenciaAdd("Endereço da Web : " & UrlWebService)
