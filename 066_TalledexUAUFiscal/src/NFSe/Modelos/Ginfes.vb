@@ -96,6 +96,8 @@ Namespace NFSe.Modelos
                     ' Each service validates against its own envio schema plus the shared tipos
                     ' and xmldsig schemas.
                     Return {GinfesArquivos.servico_consultar_situacao_lote_rps_envio_v03, GinfesArquivos.tipos_v03, GinfesArquivos.xmldsig_core_schema20020212_v03}
+                Case Fiscal.NFSe.ServicosNFSe.SituacaoLoteRPS
+                    Return {GinfesArquivos.servico_consultar_situacao_lote_rps_envio_v03, GinfesArquivos.tipos_v03, GinfesArquivos.xmldsig_core_schema20020212_v03}
                 Case Fiscal.NFSe.ServicosNFSe.CriarLoteRPS
                     Return {GinfesArquivos.servico_enviar_lote_rps_envio_v03, GinfesArquivos.tipos_v03, GinfesArquivos.xmldsig_core_schema20020212_v03}
                 Case Fiscal.NFSe.ServicosNFSe.ConsultarPeriodo
