@@ -515,7 +515,9 @@ Namespace NFSe.Modelos
 
                 If Not Nota.CNAESpecified Then
                     MensagensServicosNotaFiscal.MensagemPendenciaAdd(Estrutura.MensagensNFSe.MensagensServicosNFSe.CNAE_nf)
-                ElseIf Nota.CNAE.Length < 9 Or Nota.CNAE.Length > 9 Then
+                ElseIf Nota.CNAE.Length > 9 Then
+                    MensagensServicosNotaFiscal.MensagemPendenciaAdd(Estrutura.MensagensNFSe.MensagensServicosNFSe.CNAE_nf)
+                ElseIf Nota.CNAE.Length < 9 Then
                     ' Ajusta o CNAE informado até 9 posições com zeros computados a direita
                     Nota.CNAE = Nota.CNAE.PadRight(9, "0"c)
                 End If
