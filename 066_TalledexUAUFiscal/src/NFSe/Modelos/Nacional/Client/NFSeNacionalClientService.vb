@@ -14,7 +14,7 @@ Namespace NFSe.Modelos.Nacional.Client
     Friend Class NFSeNacionalClientService
         Inherits ApiBase
 
-        Private Const _USER_AGENT As String = "User-Agent: UAU/10.06 (compatible; UAU software empresarial versão 10.06)"
+        Private Const _USER_AGENT As String = "UAU/10.06 (compatible; UAU software empresarial versão 10.06)"
 
         Private ReadOnly _baseUrlService As String
         Private ReadOnly _emHomologacao As Boolean
