@@ -24,6 +24,8 @@ Namespace NFSe.Modelos.Nacional.Models.JsonConverters
 
             If token.Type = JTokenType.Array Then
                 Return token.ToObject(targetType, serializer)
+            ElseIf token.Type = JTokenType.Null Then
+                Return Nothing
             Else
                 Dim [single] As Object = Activator.CreateInstance(targetType)
                 DirectCast([single], IList).Add(token.ToObject(elementType, serializer))
