@@ -690,7 +690,7 @@ Namespace NFSe.Modelos
 
                 ' The DPS key pads the series to 5 characters. A longer series would lengthen the
                 ' key, so it is held to 1 to 5 characters.
-                If (ItemTrans.SerieSpecified = False OrElse ItemTrans.Serie.Length < 1) Or ItemTrans.Serie.Length > 5 Then
+                If (ItemTrans.SerieSpecified = False OrElse ItemTrans.Serie.Length < 1) OrElse ItemTrans.Serie.Length > 5 Then
                     MensagemVal.MensagemPendenciaAdd(MensagensNFSe.MensagensServicosNFSe.Serie_nf)
                     MensagemVal.MensagemPendenciaAdd("A Série da RPS para o município " & Me.NomeMunicipio & " deve ter de 1 a 5 caracteres.")
                 End If
