@@ -171,7 +171,7 @@ Namespace NFSe.Modelos
 
                 ' The series must have 1 to 5 characters.
                 If (Not NotaFiscal.SerieSpecified OrElse NotaFiscal.Serie.Length < 1) _
-                    Or NotaFiscal.Serie.Length > 5 Then
+                    OrElse NotaFiscal.Serie.Length > 5 Then
                     mensagensNota.MensagemPendenciaAdd(Serie_nf)
                     mensagensNota.MensagemPendenciaAdd("A Série da RPS para o município " & NomeMunicipio & " deve ter de 1 a 5 caracteres.")
                 End If
