@@ -122,7 +122,7 @@ Namespace NFSe.Modelos
                     Me.WebService.ClientCertificates.Add(Me.CertificadoDigital)
                 End If
                 EventosNFSe.onExecutarAcao("Enviando o arquivo para a prefeitura " & NomeMunicipio & ". Aguarde...", TotalExecucoes)
-                Me.ArquivoXMLDadosRetorno.Add(Me.WebService.ConsultarLoteRps(Me.ArquivoXMLDadosEnvio(0)))
+                Me.ArquivoXMLDadosRetorno.Add(Me.WebService.ConsultarNfseServicoPrestado(Me.ArquivoXMLDadosEnvio(0)))
             Catch ex As Exception
                 MensagensServicos.MensagemPendenciaAdd(MensagensNFSe.MensagensServicosNFSe.PendenciaWebService)
                 MensagensServicos.MensagemPendenciaAdd("Endereço da Web : " & Me.UrlWebService)
