@@ -11,7 +11,7 @@ Namespace NFSe.Modelos.XTROnline.Client
         Inherits ApiBase
 
         ' Configurações compartilhadas
-        Private Const _USER_AGENT As String = "User-Agent: UAU/10.06 (compatible; UAU software empresarial versão 10.06)"
+        Private Const _USER_AGENT As String = "UAU/10.06 (compatible; UAU software empresarial versão 10.06)"
         ''' <summary>
         ''' Converted to milliseconds in CriarRequisicao: 120 becomes 120000.
         ''' </summary>
