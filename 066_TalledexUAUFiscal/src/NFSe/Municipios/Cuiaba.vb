@@ -38,11 +38,11 @@ Namespace NFSe.Municipios
         End Function
 
         Public Overrides Function FaixaCepFinalMunicipio() As String()
-            Return {"78099999"}
+            Return {"78109999"}
         End Function
 
         ''' <summary>
-        ''' Pairs by index with FaixaCepFinalMunicipio, giving one range, 78000001 to 78099999, as
+        ''' Pairs by index with FaixaCepFinalMunicipio, giving one range, 78000001 to 78109999, as
         ''' eight digits without a hyphen.
         ''' </summary>
         Public Overrides Function FaixaCepInicialMunicipio() As String()
