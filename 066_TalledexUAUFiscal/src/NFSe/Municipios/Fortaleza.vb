@@ -333,8 +333,8 @@ Namespace NFSe.Municipios
                     ' the check passes, and a second run on the same batch shifts it again.
                     nfs.Status += 1
                 End If
-                ' Rejects only a missing series or one longer than 5 characters.
-                If nfs.SerieSpecified = False OrElse nfs.Serie.Length > 5 Then
+                ' Rejects a missing series, an empty one or one longer than 5 characters.
+                If nfs.SerieSpecified = False OrElse nfs.Serie.Length < 1 OrElse nfs.Serie.Length > 5 Then
                     ms.MensagemPendenciaAdd(MensagensNFSe.MensagensServicosNFSe.Serie_nf)
                     ms.MensagemPendenciaAdd("A Série da RPS para o município " & NomeMunicipio & " deve ter de 1 a 5 caracteres.")
                 End If
