@@ -229,6 +229,10 @@ Namespace NFSe.Municipios
                 MensagensServicos.MensagemPendenciaAdd(MensagensNFSe.MensagensServicosNFSe.Status_nf)
             End If
 
+            If MensagensServicos.QuantidadePendencia > 0 Then
+                Return False
+            End If
+
             FazAdaptacaoDasColunasRps(TalledexServicos.Item(0).Consultas.Rps)
 
             If Not AssinaturaRPSAdicionalCancelamento(TalledexServicos.Item(0).Consultas.Rps) Then
@@ -459,7 +463,7 @@ Namespace NFSe.Municipios
                 If UsarVersaoV02 Then AplicarRegrasRetencaoPisCofinsV02(nota)
                 ' Order matters here: adaptation runs first, then the signature is built from the
                 ' adapted values.
-                FazAdaptacaoDasColunasRps(nota)
+                If nota.NaturezaOperacaoSpecified AndAlso nota.NaturezaOperacao >= 1 AndAlso nota.NaturezaOperacao <= 11 Then FazAdaptacaoDasColunasRps(nota)
 
                 ' OrElse skips building the signature when this receipt already has pending
                 ' issues, and in that case the signature message is added as well. Because
