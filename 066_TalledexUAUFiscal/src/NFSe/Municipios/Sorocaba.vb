@@ -44,7 +44,7 @@ Namespace NFSe.Municipios
 
         Protected Overrides ReadOnly Property NomeSiteVerificarNFSe As String
             Get
-                Return "http://www.issdigitalslz.com.br/nfse/"
+                Return "http://www.issdigitalsod.com.br/nfse/"
             End Get
         End Property
 
