@@ -357,7 +357,7 @@ Namespace NFSe.Municipios
                 End If
 
                 ' OrElse keeps Length from being read on a series that is not specified.
-                If Not NotaFiscalAtual.SerieSpecified OrElse NotaFiscalAtual.Serie.Length > 5 Then
+                If Not NotaFiscalAtual.SerieSpecified OrElse NotaFiscalAtual.Serie.Length < 1 OrElse NotaFiscalAtual.Serie.Length > 5 Then
                     MensagensTemp.MensagemPendenciaAdd(MensagensServicosNFSe.Serie_nf)
                     MensagensTemp.MensagemPendenciaAdd("A Série da RPS para o município " & Me.NomeMunicipio & " deve ter de 1 a 5 letras.")
                 End If
