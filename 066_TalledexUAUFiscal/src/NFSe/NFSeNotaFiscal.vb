@@ -22,6 +22,12 @@ Namespace NFSe
             Me.Num_nfValue = -1
             Me.NumNfAux_nfValue = ""
             Me.Status_nfValue = -1
+            Me.EmpresaEscr_nfValue = -1
+            Me.Serie_nfValue = ""
+            Me.Especie_nfValue = ""
+            Me.NfEletronica_nfValue = -1
+            Me.Tipo_nfValue = -1
+            Me.NumRPS_nfValue = ""
             Me.CodVerificacao_nfseValue = ""
             Me.NaturezaOperacao_nfseValue = ""
             Me.RegimeEspecialTributacao_nfseValue = ""
