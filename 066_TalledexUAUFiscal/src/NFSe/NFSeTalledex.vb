@@ -262,8 +262,8 @@ Namespace NFSe
         End Get
         Set(value As Boolean)
             ' Changing this flag does not rebuild Municipio. It takes effect on the next
-            ' CriaInstanciaMunicipio, which runs when Municipio is Nothing or when
-            ' SistemaEmHomologacao changes.
+            ' CriaInstanciaMunicipio, which runs when Municipio is Nothing, when the code changes
+            ' or when SistemaEmHomologacao changes.
             mbAmbienteNacionalNFSe = value
         End Set
     End Property
@@ -324,8 +324,7 @@ Namespace NFSe
     End Property
     ''' <summary>
     ''' Has side effects. A code other than -1 overwrites CodigoIBGEValue, and a municipality
-    ''' instance is built only while Municipio is Nothing. An instance that already exists is kept
-    ''' even when the stored code now points to another municipality.
+    ''' instance is built while Municipio is Nothing or belongs to another code.
     ''' </summary>
     Public Function MunicipioEstaHomologado(Optional ByVal CodigoIBGEMunicipio As Integer = -1) As Boolean
         Try
@@ -333,14 +332,13 @@ Namespace NFSe
             If CodigoIBGEMunicipio <> -1 Then
                 Me.CodigoIBGEValue = CodigoIBGEMunicipio
             End If
-            ' In the national environment this returns True without consulting the utility list.
-            ' CriaInstanciaMunicipio may still leave Municipio as Nothing, which is why the query
-            ' methods test Municipio again after calling this.
+            ' In the national environment the utility list is not consulted. True is returned only
+            ' when CriaInstanciaMunicipio leaves an instance for the stored code.
             If oUtil.MunicipioEstaHomologado((Me.CodigoIBGEValue)) OrElse mbAmbienteNacionalNFSe = True Then
-                If Municipio Is Nothing Then
+                If Municipio Is Nothing OrElse Municipio.MunicipioIBGE <> Me.CodigoIBGEValue Then
                     Me.CriaInstanciaMunicipio()
                 End If
-                Return True
+                Return Not Municipio Is Nothing
             Else
                 Return False
             End If
@@ -398,10 +396,10 @@ Namespace NFSe
                     Exit Sub
             End Select
 
-            ' For "C:\xml\" GetDirectoryName gives "C:\xml", which is created. For "C:\xml\lote"
-            ' it gives "C:\xml", and the backslash is appended only after this step.
-            If Not IO.Directory.Exists(IO.Path.GetDirectoryName(LocalArquivos)) Then
-                IO.Directory.CreateDirectory(IO.Path.GetDirectoryName(LocalArquivos))
+            ' The folder itself is created, with or without a trailing backslash, and the
+            ' backslash is appended only after this step.
+            If Not IO.Directory.Exists(LocalArquivos) Then
+                IO.Directory.CreateDirectory(LocalArquivos)
             End If
             If LocalArquivos.Substring(LocalArquivos.Length - 1) <> "\" Then
                 LocalArquivos = LocalArquivos & "\"
@@ -426,7 +424,7 @@ Namespace NFSe
     End Sub
     ''' <summary>
     ''' Like the other query methods, this changes the stored municipality code when one is passed.
-    ''' Municipio is tested again because national mode can report True with no instance.
+    ''' Municipio is tested again before it is used.
     ''' </summary>
     Public Function ExisteServicoEmail(Optional ByVal CodigoIBGEMunicipio As Integer = -1) As Boolean
         Try
@@ -621,9 +619,8 @@ Namespace NFSe
                         'adiciona a RPS no lote gerado
                         oNFiscal.InserirNotaFiscalEnvio(Empresa_nf, oNumNF, oNumNflt)
 
-                        ' A separate instance is built for the RPS's own municipality, because
-                        ' Me.Municipio is not replaced once created and may belong to another
-                        ' code.
+                        ' A separate instance is built for the RPS's own municipality, with the
+                        ' same national flag.
                         Dim onProvedorNFSe As New NFSeTalledex(CInt(objRec.Fields.Item("Prestador_CodIBGE_NfEnd").Value), Me.mbAmbienteNacionalNFSe)
 
                         ' Municipio is Nothing here for a code without a model, and then no
@@ -757,9 +754,8 @@ Namespace NFSe
             End If
 
             ' A dtCad left at its default is Date.MinValue, so it never passes the cut-off. An
-            ' empty CEP skips the range check. CDate reads the literal by the machine's regional
-            ' settings, so day and month order follow the current culture.
-            If ValidaCepUnico And dtCad >= CDate("01/04/2024") Then
+            ' empty CEP skips the range check. The cut-off is the first of April 2024.
+            If ValidaCepUnico And dtCad >= New Date(2024, 4, 1) Then
                 oListaArrayNaturezaOperacao = New Utilitarios.Vb6MultiValores
 
                 oListaArrayNaturezaOperacao.AdicionarValor("1 - Exigível")
@@ -862,7 +858,9 @@ Namespace NFSe
             sMensagem &= " - Mensagem informada pelo serviço que foi executado:" & vbCrLf & _
                          " - " & ex.Message & vbCrLf & " - Local: " & vbCrLf & " - " & ex.StackTrace
         End If
-        EventosNFSe.onPendenciasExecucao(sMensagem)
+        If Not Municipio Is Nothing Then
+            EventosNFSe.onPendenciasExecucao(sMensagem)
+        End If
         Return False
     End Function
     ''' <summary>
