@@ -480,6 +480,7 @@ Namespace NFSe.Talledex
         
         Private _CodigoPaisSpecified As Boolean
         
+        <System.Xml.Serialization.XmlElementAttribute("Endereco")>  _
         Public Property xy() As String
             Get
                 Return Me.EnderecoValue
@@ -603,6 +604,16 @@ Namespace NFSe.Talledex
             End Get
             Set
                 Me._CodigoPais = value
+            End Set
+        End Property
+        
+        <System.Xml.Serialization.XmlIgnoreAttribute()>  _
+        Public Property xySpecified() As Boolean
+            Get
+                Return Me.EnderecoValueSpecified
+            End Get
+            Set
+                Me.EnderecoValueSpecified = value
             End Set
         End Property
         
