@@ -627,7 +627,7 @@ Namespace NFSe.Talledex
         End Property
 
         <System.Xml.Serialization.XmlIgnore()>
-        Public Property valorAliquotaIRRFSpecified As Boolean
+        Public Property ValorAliquotaIRRFSpecified As Boolean
             Get
                 Return valorAliquotaIRRFValueSpecified
             End Get
