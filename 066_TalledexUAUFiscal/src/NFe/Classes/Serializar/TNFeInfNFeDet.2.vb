@@ -324,6 +324,20 @@ Namespace NFe.Classes.Serializar
         End Property
 
         ''' <summary>
+        ''' The serializer pairs the TIS property with this flag by name. It shares its value with
+        ''' ISSpecified, so either name controls whether IS is written.
+        ''' </summary>
+        <System.Xml.Serialization.XmlIgnoreAttribute()>
+        Public Property TISSpecified() As Boolean
+            Get
+                Return Me._ISSpecified
+            End Get
+            Set(value As Boolean)
+                Me._ISSpecified = value
+            End Set
+        End Property
+
+        ''' <summary>
         ''' No instance is created in the constructor, so this stays Nothing until a TTribNFe is
         ''' assigned.
         ''' </summary>
