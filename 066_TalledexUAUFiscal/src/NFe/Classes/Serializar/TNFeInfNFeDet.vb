@@ -276,6 +276,16 @@ Namespace NFe.Classes.Serializar
             End Set
         End Property
 
+        <System.Xml.Serialization.XmlIgnoreAttribute()>
+        Public Property qBCMonoSpecified() As Boolean
+            Get
+                Return Me._qBCMonopecified
+            End Get
+            Set(value As Boolean)
+                Me._qBCMonopecified = value
+            End Set
+        End Property
+
         Public Property adRemICMS() As String
             Get
                 Return Me._adRemICMS
@@ -287,6 +297,16 @@ Namespace NFe.Classes.Serializar
 
         <System.Xml.Serialization.XmlIgnoreAttribute()>
         Public Property adRemICMSpecified() As Boolean
+            Get
+                Return Me._adRemICMSpecified
+            End Get
+            Set(value As Boolean)
+                Me._adRemICMSpecified = value
+            End Set
+        End Property
+
+        <System.Xml.Serialization.XmlIgnoreAttribute()>
+        Public Property adRemICMSSpecified() As Boolean
             Get
                 Return Me._adRemICMSpecified
             End Get
@@ -696,7 +716,7 @@ Namespace NFe.Classes.Serializar
             MyBase.New()
             Me.origSpecified = False
             Me.CSTSpecified = False
-            Me.qBCMonoRet = CStr(False)
+            Me.qBCMonoRet = Nothing
             Me.qBCMonoRetSpecified = False
             Me.adRemICMSRetSpecified = False
             Me.vICMSMonoRetSpecified = False
