@@ -141,8 +141,8 @@ Namespace NFe.Classes.Serializar
         Private _vFCPSpecified As Boolean
 
         ''' <summary>
-        ''' Follows the same flag rule as the other values. It is written only while
-        ''' vICMSSTDesonSpecified is True.
+        ''' Kept for callers that set it, but never written, because the ICMS00 group has no such
+        ''' element.
         ''' </summary>
         Private _vICMSSTDeson As TNFeInfNFeDetImpostoICMSICMS10ModDesICMSST
 
@@ -330,6 +330,7 @@ Namespace NFe.Classes.Serializar
             End Set
         End Property
 
+        <System.Xml.Serialization.XmlIgnoreAttribute()>
         Public Property vICMSSTDeson() As TNFeInfNFeDetImpostoICMSICMS10ModDesICMSST
             Get
                 Return Me._vICMSSTDeson
