@@ -61,6 +61,7 @@ Namespace NFe.Classes.Serializar
         End Property
         Private _cEANSpecified As Boolean
 
+        <System.Xml.Serialization.XmlElementAttribute("cBarra")>
         Public Property cBarrra() As String
             Get
                 Return Me._cBarrra
@@ -70,6 +71,10 @@ Namespace NFe.Classes.Serializar
             End Set
         End Property
         Private _cBarrra As String
+
+        Public Function ShouldSerializecBarrra() As Boolean
+            Return Me._cBarraSpecified
+        End Function
 
         <System.Xml.Serialization.XmlIgnoreAttribute()>
         Public Property cBarraSpecified() As Boolean
@@ -162,7 +167,7 @@ Namespace NFe.Classes.Serializar
         Private _CEST As String
 
         <System.Xml.Serialization.XmlIgnoreAttribute()>
-        Public Property cESTSpecified() As Boolean
+        Public Property CESTSpecified() As Boolean
             Get
                 Return Me._cESTSpecified
             End Get
@@ -741,7 +746,7 @@ Namespace NFe.Classes.Serializar
         End Property
         Private _nItemPedSpecified As Boolean
 
-        <System.Xml.Serialization.XmlAttribute()>
+        <System.Xml.Serialization.XmlElementAttribute("nFCI")>
         Public Property nFCI() As String
             Get
                 Return Me._nFCI
