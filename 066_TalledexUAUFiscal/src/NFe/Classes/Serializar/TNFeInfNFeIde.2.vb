@@ -100,20 +100,6 @@ Namespace NFe.Classes.Serializar
          End Set
       End Property
 
-      '''<comentario>
-      ''' Modelo do Documento Fiscal referenciado
-      ''' tipo: TMod 
-      '''</comentario>
-      <System.Xml.Serialization.XmlElementAttribute("mod", GetType(TNFeInfNFeIdeNFrefRefNFMod))>
-      Public Property mMod() As TNFeInfNFeIdeNFrefRefNFMod
-         Get
-            Return Me._mMod
-         End Get
-         Set(ByVal value As TNFeInfNFeIdeNFrefRefNFMod)
-            Me._mMod = value
-         End Set
-      End Property
-
       ''' <summary>
       ''' The flag pairs with the property name mMod, not with the element name mod. Renaming one of
       ''' the two without the other breaks the pairing, and mod is then always written.
@@ -188,6 +174,20 @@ Namespace NFe.Classes.Serializar
       End Property
 
       '''<comentario>
+      ''' Modelo do Documento Fiscal referenciado
+      ''' tipo: TMod 
+      '''</comentario>
+      <System.Xml.Serialization.XmlElementAttribute("mod", GetType(TNFeInfNFeIdeNFrefRefNFMod))>
+      Public Property mMod() As TNFeInfNFeIdeNFrefRefNFMod
+         Get
+            Return Me._mMod
+         End Get
+         Set(ByVal value As TNFeInfNFeIdeNFrefRefNFMod)
+            Me._mMod = value
+         End Set
+      End Property
+
+      '''<comentario>
       ''' Série do Documento Fiscal referenciado.
       ''' tipo: Série de 000 a 999, com validação 1-999 no Web Service
       '''</comentario>
@@ -247,22 +247,6 @@ Namespace NFe.Classes.Serializar
          End Get
          Set(ByVal value As ItemChoiceType)
             _CpfCnpjElementName = value
-         End Set
-      End Property
-
-      '''<comentario>
-      ''' CNPJ ou CPF do emitente da Nota Fiscal referenciada.
-      ''' tipo: choice 
-      '''</comentario>
-      <System.Xml.Serialization.XmlElement("CNPJ", GetType(String))>
-      <System.Xml.Serialization.XmlElement("CPF", GetType(String))>
-      <System.Xml.Serialization.XmlChoiceIdentifier("CpfCnpjElementName")>
-      Public Property CpfCnpj() As String
-         Get
-            Return Me._CpfCnpj
-         End Get
-         Set(ByVal value As String)
-            Me._CpfCnpj = value
          End Set
       End Property
 
@@ -352,20 +336,6 @@ Namespace NFe.Classes.Serializar
          End Set
       End Property
 
-      '''<comentario>
-      ''' Modelo do Documento Fiscal referenciado (1-Modelo 1/1A, 4-Produtor Rural)
-      ''' tipo: TMod 
-      '''</comentario>
-      <System.Xml.Serialization.XmlElementAttribute("mod", GetType(TNFeInfNFeIdeNFrefRefNFPMod))>
-      Public Property mMod() As TNFeInfNFeIdeNFrefRefNFPMod
-         Get
-            Return Me._mMod
-         End Get
-         Set(ByVal value As TNFeInfNFeIdeNFrefRefNFPMod)
-            Me._mMod = value
-         End Set
-      End Property
-
       <System.Xml.Serialization.XmlIgnoreAttribute()>
       Public Property mModSpecified() As Boolean
          Get
@@ -423,6 +393,22 @@ Namespace NFe.Classes.Serializar
       End Property
 
       '''<comentario>
+      ''' CNPJ ou CPF do emitente da Nota Fiscal referenciada.
+      ''' tipo: choice 
+      '''</comentario>
+      <System.Xml.Serialization.XmlElement("CNPJ", GetType(String))>
+      <System.Xml.Serialization.XmlElement("CPF", GetType(String))>
+      <System.Xml.Serialization.XmlChoiceIdentifier("CpfCnpjElementName")>
+      Public Property CpfCnpj() As String
+         Get
+            Return Me._CpfCnpj
+         End Get
+         Set(ByVal value As String)
+            Me._CpfCnpj = value
+         End Set
+      End Property
+
+      '''<comentario>
       ''' Número de Inscrição Estadual do Produtor Rural referenciado.
       ''' tipo: TIe
       '''</comentario>
@@ -432,6 +418,20 @@ Namespace NFe.Classes.Serializar
          End Get
          Set(ByVal value As String)
             Me._IE = value
+         End Set
+      End Property
+
+      '''<comentario>
+      ''' Modelo do Documento Fiscal referenciado (1-Modelo 1/1A, 4-Produtor Rural)
+      ''' tipo: TMod 
+      '''</comentario>
+      <System.Xml.Serialization.XmlElementAttribute("mod", GetType(TNFeInfNFeIdeNFrefRefNFPMod))>
+      Public Property mMod() As TNFeInfNFeIdeNFrefRefNFPMod
+         Get
+            Return Me._mMod
+         End Get
+         Set(ByVal value As TNFeInfNFeIdeNFrefRefNFPMod)
+            Me._mMod = value
          End Set
       End Property
 
@@ -535,6 +535,32 @@ Namespace NFe.Classes.Serializar
          End Set
       End Property
 
+      '''<comentario>
+      ''' Informações Adicionais de Interesse do Fisco
+      ''' tipo: Tdet/infAdic/infAdFisco
+      '''</comentario>
+      Public Property infAdFisco() As String
+         Get
+            Return Me._infAdFisco
+         End Get
+         Set(ByVal value As String)
+            Me._infAdFisco = value
+         End Set
+      End Property
+
+      '''<comentario>
+      ''' Informações Complementares de interesse do Contribuinte
+      ''' tipo: Global
+      '''</comentario>
+      Public Property infCpl() As String
+         Get
+            Return Me._infCpl
+         End Get
+         Set(ByVal value As String)
+            Me._infCpl = value
+         End Set
+      End Property
+
       ''' <summary>
       ''' XmlElement on a list writes each item as a sibling obsCont element with no wrapper.
       ''' Without it, the default nests the items inside one container element.
@@ -596,32 +622,6 @@ Namespace NFe.Classes.Serializar
          End Get
          Set(ByVal value As Boolean)
             Me._procRefSpecified = value
-         End Set
-      End Property
-
-      '''<comentario>
-      ''' Informações Adicionais de Interesse do Fisco
-      ''' tipo: Tdet/infAdic/infAdFisco
-      '''</comentario>
-      Public Property infAdFisco() As String
-         Get
-            Return Me._infAdFisco
-         End Get
-         Set(ByVal value As String)
-            Me._infAdFisco = value
-         End Set
-      End Property
-
-      '''<comentario>
-      ''' Informações Complementares de interesse do Contribuinte
-      ''' tipo: Global
-      '''</comentario>
-      Public Property infCpl() As String
-         Get
-            Return Me._infCpl
-         End Get
-         Set(ByVal value As String)
-            Me._infCpl = value
          End Set
       End Property
    End Class
