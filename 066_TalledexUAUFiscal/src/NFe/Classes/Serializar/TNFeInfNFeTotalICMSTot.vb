@@ -743,6 +743,16 @@ Namespace NFe.Classes.Serializar
             End Set
         End Property
 
+        <XmlIgnore()>
+        Public Property qBCMonoRetSpecified() As Boolean
+            Get
+                Return Me._vqBCMonoRetSpecified
+            End Get
+            Set(ByVal value As Boolean)
+                Me._vqBCMonoRetSpecified = value
+            End Set
+        End Property
+
         Public Property vICMSMonoRet() As String
             Get
                 Return Me._vICMSMonoRet
