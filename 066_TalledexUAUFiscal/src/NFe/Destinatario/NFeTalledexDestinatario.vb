@@ -38,6 +38,7 @@ Namespace NFe.Destinatario
         ''' GravarArquivoNFe reads it to choose which download service to save from.
         ''' </summary>
         Private TipoImportacao As Integer
+        Private ChaveCTeValue As String
 
         ''' <summary>
         ''' COM clients create the object here and then call CriarInstanciaVB6. Until then the
@@ -224,6 +225,7 @@ Namespace NFe.Destinatario
         Public Function BuscarCTePorChave(ChaveCTe As String, captcha As String, ByRef msgErroRetorno As String) As Boolean
             Try
                 TipoImportacao = 1
+                Me.ChaveCTeValue = ChaveCTe
                 ServicosCTEValue = New DestinatarioServicosCTe(CertificadoDigital, Me.CodigoIBGE, Me.InscricaoCNPJ, Me.SistemaHomologacao, Me.NFEventosAcoes, 16)
                 Dim xmlCTe As String = ""
                 Dim objCTe As New cteProc()
@@ -441,6 +443,11 @@ Namespace NFe.Destinatario
                             Me.NFEventosAcoes.onExecutarAlerta("Não foi realizado o download da CTe, não será possível salvar o arquivo.")
                             Return False
                         Else
+                            RetornoChaveNFe = Me.ChaveCTeValue
+                            If Not GerenciadoraCTe.PreencherXMLDocumento(retornoXMLNota, RetornoChaveNFe, Me.CodigoEmpresaValue) Then
+                                Me.NFEventosAcoes.onExecutarAlerta("Não foi realizado o download da CTe, não será possível salvar o arquivo.")
+                                Return False
+                            End If
                             docDemonstrativo = "proccte"
                         End If
                 End Select
@@ -489,7 +496,7 @@ Namespace NFe.Destinatario
             Catch ex As Excecoes
                 If ex.EErroUAUFiscal Then
                     Me.NFEventosAcoes.onPendenciasExecucao(ex.MensagemPersonalizada)
-                    Return False
+                    Return ""
                 Else
                     Throw ex.Erro
                 End If
