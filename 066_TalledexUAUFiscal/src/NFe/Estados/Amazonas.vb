@@ -105,7 +105,7 @@ Namespace NFe.Estados
                     NFe.infNFe.emit.IEST = NFUtilitarios.SomenteNumeros(NFe.infNFe.emit.IEST)
                 End If
 
-                ' An exception here is swallowed and skips the remaining steps, including tpAmb.
+                ' An exception here is passed on to the caller.
                 If NFe.infNFe.dest.IESpecified = True Then
                     NFe.infNFe.dest.IE = NFUtilitarios.SomenteNumeros(NFe.infNFe.dest.IE)
                 End If
@@ -120,7 +120,7 @@ Namespace NFe.Estados
                 End If
 
             Catch ex As Exception
-
+                Throw
             End Try
 
         End Sub
