@@ -127,8 +127,8 @@ Namespace NFe.Estados
                     NFe.infNFe.emit.IEST = NFUtilitarios.SomenteNumeros(NFe.infNFe.emit.IEST)
                 End If
 
-                ' An exception anywhere in this block is swallowed and ends the block. Later
-                ' steps, including the environment flag, then keep the caller's values.
+                ' An exception anywhere in this block ends the block and is passed on to the
+                ' caller. Later steps, including the environment flag, then keep the caller's values.
                 If NFe.infNFe.dest.IESpecified = True Then
                     NFe.infNFe.dest.IE = NFUtilitarios.SomenteNumeros(NFe.infNFe.dest.IE)
                 End If
@@ -144,7 +144,7 @@ Namespace NFe.Estados
                 End If
 
             Catch ex As Exception
-
+                Throw
             End Try
 
         End Sub
