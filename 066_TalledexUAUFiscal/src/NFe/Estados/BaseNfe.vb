@@ -66,9 +66,8 @@ Namespace NFe.Estados
 
                 'Faz o laço para tentar utilizar todos os protocolos    
                 For Each protocol As SecurityProtocolType In protocolos
-                    ' Any exception starts the next protocol attempt, not only a handshake
-                    ' failure. A call that reached the service and then failed is sent again under
-                    ' the next protocol.
+                    ' Only a failed handshake or an incomplete send starts the next protocol attempt.
+                    ' Any other error goes straight to the outer catch, so the batch is not sent again.
                     Try
                         'Define o protocolo para o teste
                         ServicePointManager.SecurityProtocol = protocol
@@ -78,7 +77,7 @@ Namespace NFe.Estados
 
                         'Saímos do laço
                         Exit For
-                    Catch ex As Exception
+                    Catch ex As WebException When ex.Status = WebExceptionStatus.SecureChannelFailure OrElse ex.Status = WebExceptionStatus.SendFailure
                         'Caso seja o ultimo item da lista, gera a exceção caso todos os protocolos de segurança falhem
                         If protocol = protocolos.Last() Then
                             ' The last error is kept as the inner exception and its text goes into
@@ -298,9 +297,9 @@ Namespace NFe.Estados
                     ' Definir informações particulares de um Estado.
                     DefinirInformacoesParticularesDoEstadoParaNFe(NFe)
 
-                    ' This check fails only when both flags are unset. It adds no message, so the
+                    ' This check fails when either flag is unset. It adds no message, so the
                     ' caller gets False without an explanation for this case.
-                    If Not (NFe.infNFe.emitSpecified) AndAlso Not NFe.infNFe.emit.CpfCnpjSpecified Then
+                    If Not (NFe.infNFe.emitSpecified) OrElse Not NFe.infNFe.emit.CpfCnpjSpecified Then
                         LoteValido = False
                     End If
 
