@@ -128,8 +128,7 @@ Namespace NFe.Estados
         ''' <param name="NFe"></param>
         ''' <remarks></remarks>
         Protected Overrides Sub DefinirInformacoesParticularesDoEstadoParaNFe(ByRef NFe As TNFe)
-            ' As in the other states, any exception here is dropped, and the remaining steps are
-            ' skipped without an error reaching the caller.
+            ' Any exception here is passed on to the caller, so no step is skipped silently.
             Try
                 NFe.infNFe.versaoSpecified = True
                 ' The version is always overwritten with VersaoServicoLote.
@@ -159,7 +158,7 @@ Namespace NFe.Estados
                 End If
 
             Catch ex As Exception
-
+                Throw
             End Try
         End Sub
 
