@@ -88,8 +88,8 @@ Namespace NFe.Estados
         ''' <param name="NFe"></param>
         ''' <remarks></remarks>
         Protected Overrides Sub DefinirInformacoesParticularesDoEstadoParaNFe(ByRef NFe As TNFe)
-            ' Any exception in these steps is caught and dropped. For example, a missing emit or
-            ' dest leaves the later steps undone, and the caller gets no error.
+            ' Any exception in these steps is passed on to the caller. For example, a missing emit
+            ' or dest stops the later steps, and the caller gets the error.
             Try
                 NFe.infNFe.versaoSpecified = True
                 ' The version is always overwritten with VersaoServicoLote, whatever the caller
@@ -121,6 +121,7 @@ Namespace NFe.Estados
                 End If
 
             Catch ex As Exception
+                Throw
 
             End Try
         End Sub
