@@ -68,8 +68,7 @@ Namespace NFe.Estados
 
     ''' <summary>
     ''' Changes the NFe object in place, just before it is serialized for sending. Any exception
-    ''' raised in this method is caught, and the method returns with the changes applied up to that
-    ''' point.
+    ''' raised in this method is passed on to the caller.
     ''' </summary>
     Protected Overrides Sub DefinirInformacoesParticularesDoEstadoParaNFe(ByRef NFe As TNFe)
       Try
@@ -96,7 +95,7 @@ Namespace NFe.Estados
           NFe.infNFe.ide.tpAmb = TAmb.Producao_1
         End If
       Catch ex As Exception
-
+        Throw
       End Try
     End Sub
 
@@ -275,7 +274,7 @@ Namespace NFe.Estados
           NFe.infNFe.ide.tpAmb = TAmb.Producao_1
         End If
       Catch ex As Exception
-
+        Throw
       End Try
     End Sub
 
@@ -349,7 +348,7 @@ Namespace NFe.Estados
           NFe.infNFe.ide.tpAmb = TAmb.Producao_1
         End If
       Catch ex As Exception
-
+        Throw
       End Try
     End Sub
 
@@ -492,7 +491,7 @@ Namespace NFe.Estados
           NFe.infNFe.ide.tpAmb = TAmb.Producao_1
         End If
       Catch ex As Exception
-
+        Throw
       End Try
     End Sub
 
