@@ -118,6 +118,7 @@ Namespace NFe.Estados
 
 
             Catch ex As Exception
+                Throw
 
 
             End Try
