@@ -107,8 +107,8 @@ Namespace NFe.Estados
                     NFe.infNFe.emit.IEST = NFUtilitarios.SomenteNumeros(NFe.infNFe.emit.IEST)
                 End If
 
-                ' An exception in this block is swallowed and skips the remaining steps, including
-                ' tpAmb.
+                ' An exception in this block is passed on to the caller, skipping the remaining
+                ' steps, including tpAmb.
                 If NFe.infNFe.dest.IESpecified = True Then
                     NFe.infNFe.dest.IE = NFUtilitarios.SomenteNumeros(NFe.infNFe.dest.IE)
                 End If
@@ -123,7 +123,7 @@ Namespace NFe.Estados
                 End If
 
             Catch ex As Exception
-
+                Throw
             End Try
 
         End Sub
