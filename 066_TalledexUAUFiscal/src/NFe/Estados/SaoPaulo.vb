@@ -94,10 +94,10 @@ Namespace NFe.Estados
                 NFe.infNFe.versao = VersaoServicoLote
 
                 ' Only registration numbers flagged as present are reduced to digits.
-                If NFe.infNFe.emit.IESpecified Then NFe.infNFe.emit.IE = NFUtilitarios.SomenteNumeros(NFe.infNFe.emit.IE)
-                If NFe.infNFe.emit.IESTSpecified Then NFe.infNFe.emit.IEST = NFUtilitarios.SomenteNumeros(NFe.infNFe.emit.IEST)
+                If NFe.infNFe.emit IsNot Nothing AndAlso NFe.infNFe.emit.IESpecified Then NFe.infNFe.emit.IE = NFUtilitarios.SomenteNumeros(NFe.infNFe.emit.IE)
+                If NFe.infNFe.emit IsNot Nothing AndAlso NFe.infNFe.emit.IESTSpecified Then NFe.infNFe.emit.IEST = NFUtilitarios.SomenteNumeros(NFe.infNFe.emit.IEST)
 
-                If NFe.infNFe.dest.IESpecified Then NFe.infNFe.dest.IE = NFUtilitarios.SomenteNumeros(NFe.infNFe.dest.IE)
+                If NFe.infNFe.dest IsNot Nothing AndAlso NFe.infNFe.dest.IESpecified Then NFe.infNFe.dest.IE = NFUtilitarios.SomenteNumeros(NFe.infNFe.dest.IE)
 
                 ' The environment code is always emitted, as 2 in test mode and 1 in production.
                 If EmHomologacao Then
@@ -114,6 +114,7 @@ Namespace NFe.Estados
 
 
             Catch ex As Exception
+                Throw
 
 
             End Try
