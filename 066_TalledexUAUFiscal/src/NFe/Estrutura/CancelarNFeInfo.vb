@@ -345,6 +345,7 @@ Namespace NFe.Estrutura
                                     .CancelarNFeRetornoAntigoValue.infCanc.cStatSpecified = True
 
                                     .CancelarNFeRetornoAntigoValue.infCanc.xMotivo = "O Retorno da Sefaz do estado, não corresponde a um valor válido para o cancelamento da NF-e. Entre em contato com a Sefaz do estado para esclarecimento."
+                                    .CancelarNFeRetornoAntigoValue.infCanc.xMotivoSpecified = True
 
                                     .CancelarNFeRetornoAntigoValue.infCancSpecified = .CancelarNFeEnvio.infCanc.chNFeSpecified
 
