@@ -345,8 +345,8 @@ Public Class ItensNotaFiscal
                         ItemSchema.imposto.ICMS.ICMSElementName = ItemChoiceICMS.ICMSSN202
 
                     Case "300"
-                        tipoCST = New TNFeInfNFeDetImpostoPISPISOutr
-                        ItemSchema.imposto.ICMS.ICMSElementName = ItemChoiceICMS.ICMSOutraUF
+                        tipoCST = New TNFeInfNFeDetImpostoICMSICMSSN102
+                        ItemSchema.imposto.ICMS.ICMSElementName = ItemChoiceICMS.ICMSSN102
 
                     Case "500"
                         tipoCST = New TNFeInfNFeDetImpostoICMSICMSSN500
@@ -417,7 +417,7 @@ Public Class ItensNotaFiscal
         Try
             Dim cstPis As String = NFUtilitarios.ParaString(rsConsulta.Fields("CSTPis_infp").Value) 'PIS
 
-            If cstPis <> "04" AndAlso cstPis = "06" AndAlso cstPis = "07" AndAlso cstPis = "08" AndAlso cstPis = "09" AndAlso rsConsulta.Fields("ValPisDebito_infp").Value = 0 Then
+            If cstPis <> "04" AndAlso cstPis <> "06" AndAlso cstPis <> "07" AndAlso cstPis <> "08" AndAlso cstPis <> "09" AndAlso NFUtilitarios.ParaDecimal(rsConsulta.Fields("ValPisDebito_infp").Value) = 0 Then
                 Exit Sub
             End If
 
@@ -473,7 +473,7 @@ Public Class ItensNotaFiscal
         Try
             Dim cstCofins As String = NFUtilitarios.ParaString(rsConsulta.Fields("CSTCofins_infp").Value) 'CST COFINS
 
-            If cstCofins <> "04" AndAlso cstCofins = "06" AndAlso cstCofins = "07" AndAlso cstCofins = "08" AndAlso cstCofins = "09" AndAlso rsConsulta.Fields("ValCofinsDebito_infp").Value = 0 Then
+            If cstCofins <> "04" AndAlso cstCofins <> "06" AndAlso cstCofins <> "07" AndAlso cstCofins <> "08" AndAlso cstCofins <> "09" AndAlso NFUtilitarios.ParaDecimal(rsConsulta.Fields("ValCofinsDebito_infp").Value) = 0 Then
                 Exit Sub
             End If
 
@@ -859,7 +859,7 @@ Public Class ItensNotaFiscal
         ''Toda informação com tamanho maior que 120 caracteres, será o valor do Tag infAdProd
         If (ItemSchema.prod.xProd.Length > 120) Then
             Dim i As Integer = 0
-            Dim indice As Int32 = 0
+            Dim indice As Int32 = 120
 
             For i = 119 To 0 Step -1
                 If (ItemSchema.prod.xProd.Substring(i, 1) = " ") Then
