@@ -164,11 +164,11 @@ Public Class ItensNotaFiscalServicos
             CST = ParaString(rsConsulta.Fields("CSTPis_infp").Value)
 
             If CST <> "04" AndAlso _
-               CST = "06" AndAlso _
-               CST = "07" AndAlso _
-               CST = "08" AndAlso _
-               CST = "09" AndAlso _
-               rsConsulta.Fields("ValPisDebito_infp").Value = 0 Then
+               CST <> "06" AndAlso _
+               CST <> "07" AndAlso _
+               CST <> "08" AndAlso _
+               CST <> "09" AndAlso _
+               ParaDecimal(rsConsulta.Fields("ValPisDebito_infp").Value) = 0 Then
                 Exit Sub
             End If
 
@@ -197,11 +197,11 @@ Public Class ItensNotaFiscalServicos
             CST = ParaString(rsConsulta.Fields("CSTCofins_infp").Value)
 
             If CST <> "04" AndAlso _
-               CST = "06" AndAlso _
-               CST = "07" AndAlso _
-               CST = "08" AndAlso _
-               CST = "09" AndAlso _
-               rsConsulta.Fields("ValCofinsDebito_infp").Value = 0 Then
+               CST <> "06" AndAlso _
+               CST <> "07" AndAlso _
+               CST <> "08" AndAlso _
+               CST <> "09" AndAlso _
+               ParaDecimal(rsConsulta.Fields("ValCofinsDebito_infp").Value) = 0 Then
                 Exit Sub
             End If
 
@@ -230,7 +230,7 @@ Public Class ItensNotaFiscalServicos
             ' rest goes to infAdProd. Example: 150 characters with the last space at index 110
             ' gives xProd = characters 0–109 and infAdProd = the remaining 40, both trimmed.
             If ItemSchema.prod.xProd.Length > 120 Then
-                PosicaoNoMeio = 0
+                PosicaoNoMeio = 120
 
                 'Preenche a tag infAdProd para que a descrição do produto não ultrapasse 120 caracteres
                 For i = 119 To 0 Step -1
