@@ -827,7 +827,7 @@ Namespace NFe.Estrutura
                 End If
 
                 'Verificar se o prazo para cancelamento é expirado
-                If (oRS.Fields("DataEnvio_nfle").Value Is Nothing AndAlso oRS.Fields("DataEnvio_nfle").Value Is DBNull.Value AndAlso oRS.Fields("DataEnvio_nfle").Value.AddMinutes(15) > DateTime.Now) Then
+                If (oRS.Fields("DataEnvio_nfle").Value IsNot Nothing AndAlso oRS.Fields("DataEnvio_nfle").Value IsNot DBNull.Value AndAlso CDate(oRS.Fields("DataEnvio_nfle").Value).AddMinutes(15) > DateTime.Now) Then
                     Me.MensagensInfo.MensagensAdd("Para cancelar uma NF-e, é necessário um prazo de pelo menos 15 minutos após sua aprovação. A NF-e poderá ser cancelada a partir de " & CDate(oRS.Fields("DataEnvio_nfle").Value).AddMinutes(15).ToString("dd/MM/yyyy HH:mm") & ".")
                     Return False
                 End If
@@ -1461,7 +1461,9 @@ Namespace NFe.Estrutura
             Catch ex As Exception
                 ' Any failure after BeginTransaction undoes every note, batch and XML write made
                 ' in this call.
-                tm.RollbackTransaction()
+                If tm IsNot Nothing Then
+                    tm.RollbackTransaction()
+                End If
                 Throw
             End Try
         End Function
@@ -1511,6 +1513,9 @@ Namespace NFe.Estrutura
                             ' Each NF-e goes through the state-specific ValidarDocumentoXML before
                             ' signing. The signed result is stored back at the same index.
                             DocumentoXML = Me.ValidarDocumentoXML(Me.ServicosInfo.ServicoTransmissaoLote(i).DocumentoXMLNFe, Servico)
+                            If DocumentoXML Is Nothing Then
+                                Return False
+                            End If
                             Call ServicosSefaz.AssinarDocumentoXML(Servico, DocumentoXML, Me.CertificadoDigital)
                             Me.ServicosInfo.ServicoTransmissaoLote(i).DocumentoXMLNFe = DocumentoXML
                         Next
