@@ -238,7 +238,9 @@ Public Class ServicosSefaz
 
                         ' Validando o XML
 
-                        If (Not ValidarXMLComSchema(ConteudoXML, vArqsValidacao, [NameSpace], msgVer300)) Then
+                        XMLValidado = ValidarXMLComSchema(ConteudoXML, vArqsValidacao, [NameSpace], msgVer300)
+
+                        If Not XMLValidado Then
 
                             vArqsValidacao = New String() {CTeArquivos.xmldsig_core_schema_v1_01, _
                                                            CTeArquivos.procCTe_v2_00, _
@@ -256,7 +258,9 @@ Public Class ServicosSefaz
                                                                CTeArquivos.consReciCteTiposBasico_v1_04, _
                                                                CTeArquivos.tiposGeralCTe_v1_04}
 
-                                If Not ValidarXMLComSchema(ConteudoXML, vArqsValidacao, [NameSpace], msgVer104) Then
+                                XMLValidado = ValidarXMLComSchema(ConteudoXML, vArqsValidacao, [NameSpace], msgVer104)
+
+                                If Not XMLValidado Then
 
                                     vArqsValidacao = New String() {CTeArquivos.xmldsig_core_schema_v1_01, _
                                                                    CTeArquivos.procCTe_v1_03, _
@@ -264,7 +268,9 @@ Public Class ServicosSefaz
                                                                    CTeArquivos.consReciCteTiposBasico_v1_03, _
                                                                    CTeArquivos.tiposGeralCTe_v1_03}
 
-                                    If Not ValidarXMLComSchema(ConteudoXML, vArqsValidacao, [NameSpace], msgVer103) Then
+                                    XMLValidado = ValidarXMLComSchema(ConteudoXML, vArqsValidacao, [NameSpace], msgVer103)
+
+                                    If Not XMLValidado Then
 
                                         vArqsValidacao = New String() {CTeArquivos.xmldsig_core_schema_v1_01, _
                                                                        CTeArquivos.procCTe_v1_02, _
@@ -272,7 +278,7 @@ Public Class ServicosSefaz
                                                                        CTeArquivos.consReciCteTiposBasico_v1_01, _
                                                                        CTeArquivos.tiposBasico_v1_02}
 
-                                        ValidarXMLComSchema(ConteudoXML, vArqsValidacao, [NameSpace], msgVer102)
+                                        XMLValidado = ValidarXMLComSchema(ConteudoXML, vArqsValidacao, [NameSpace], msgVer102)
                                     End If
                                 End If
                             End If
@@ -377,6 +383,7 @@ Public Class ServicosSefaz
                         Dim ArqsVer310 As Boolean = False
 
                         Dim vNameSpace() As String = {"http://www.w3.org/2000/09/xmldsig#", _
+                                                          "http://www.portalfiscal.inf.br/nfe", _
                                                           "http://www.portalfiscal.inf.br/nfe", _
                                                           "http://www.portalfiscal.inf.br/nfe", _
                                                           "http://www.portalfiscal.inf.br/nfe", _
