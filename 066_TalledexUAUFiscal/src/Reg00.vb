@@ -39,7 +39,7 @@ Public Class Reg00
         ' must use "CNAE".
         CNAEF = New Talledex.UAU.Comp.LayoutRegistro(17, "CNAE", "CNAE-F", True, 7, 0, 52, 58, Talledex.UAU.Comp.LayoutRegistro.TipoCampo.Numerico)
         DesmembramentoCNAE = New Talledex.UAU.Comp.LayoutRegistro(18, "DesmembramentoCNAE", "Desmembramento do CNAE-F", True, 2, 0, 59, 60, Talledex.UAU.Comp.LayoutRegistro.TipoCampo.Numerico)
-        Aceite = New Talledex.UAU.Comp.LayoutRegistro(19, "Aceite", "Termo de Aceite", True, 1, 0, 60, 61, Talledex.UAU.Comp.LayoutRegistro.TipoCampo.Numerico)
+        Aceite = New Talledex.UAU.Comp.LayoutRegistro(19, "Aceite", "Termo de Aceite", True, 1, 0, 61, 61, Talledex.UAU.Comp.LayoutRegistro.TipoCampo.Numerico)
     End Sub
     Public Property Tipo As Comp.LayoutRegistro
     Public Property IE As Comp.LayoutRegistro
