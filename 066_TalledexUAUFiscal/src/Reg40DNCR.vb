@@ -112,7 +112,7 @@ Public Class Reg40DNCR
         DataDeCompetencia = New LayoutRegistro(35, "DataDeCompetencia", "Usar a dt de emissão da NFS qdo ISS não retido e a dt pagamento qdo ISS retido.", True, 8, 0, 777, 784, LayoutRegistro.TipoCampo.Alfanumerico)
         CodObra = New LayoutRegistro(36, "CodObra", vbTab & "Informe CEI(com dv)/CodObra para serviços de construção civil. Se a não possui CEI, digite CO", False, 15, 0, 785, 799, LayoutRegistro.TipoCampo.Alfanumerico)
         Anotacoes = New LayoutRegistro(37, "Anotacoes", "Anotação de Responsabilidade Técnica para serviços de construção civil.", False, 15, 0, 800, 814, LayoutRegistro.TipoCampo.Alfanumerico)
-        DiscriminacaoSev = New LayoutRegistro(38, "DiscriminacaoSev", "Endereço do resadTipo do endereço do prestador", False, 300, 0, 815, 1115, LayoutRegistro.TipoCampo.Alfanumerico)
+        DiscriminacaoSev = New LayoutRegistro(38, "DiscriminacaoSev", "Endereço do resadTipo do endereço do prestador", False, 300, 0, 815, 1114, LayoutRegistro.TipoCampo.Alfanumerico)
     End Sub
 
     Public Function BuscaTipoReg() As String
