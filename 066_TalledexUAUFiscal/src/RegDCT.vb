@@ -19,23 +19,23 @@ Public Class RegDCT
                                     True, 3, 0, 1, 3, LayoutRegistro.TipoCampo.Alfanumerico)
 
         MuCo = New LayoutRegistro(2, "MuCo", "Código da tabela do IBGE do município de coleta/início do serviço.",
-                                    True, 53, 0, 4, 8, LayoutRegistro.TipoCampo.Numerico)
+                                    True, 5, 0, 4, 8, LayoutRegistro.TipoCampo.Numerico)
 
         UfCo = New LayoutRegistro(3, "UfCo", "UF de coleta/início do serviço. Sigla deve existir na tabela de unidades da Federação.",
-                                    True, 23, 0, 9, 10, LayoutRegistro.TipoCampo.Alfanumerico)
+                                    True, 2, 0, 9, 10, LayoutRegistro.TipoCampo.Alfanumerico)
 
         MuEn = New LayoutRegistro(4, "MuEn", "Código da tabela do IBGE do município de entrega/destino do serviço.",
-                                    True, 53, 0, 11, 15, LayoutRegistro.TipoCampo.Numerico)
+                                    True, 5, 0, 11, 15, LayoutRegistro.TipoCampo.Numerico)
 
         UFEn = New LayoutRegistro(5, "UFEn", "UF de entrega/destino do serviço. Sigla deve existir na tabela de unidades da Federação.",
-                                    True, 23, 0, 16, 17, LayoutRegistro.TipoCampo.Alfanumerico)
+                                    True, 2, 0, 16, 17, LayoutRegistro.TipoCampo.Alfanumerico)
 
         ' Positions 18 to 30 give the 13 characters of its size, two of them decimal places.
         Qtde = New LayoutRegistro(6, "Qtde", "Quantidade das mercadorias.",
                                     True, 13, 2, 18, 30, LayoutRegistro.TipoCampo.Numerico)
 
         Unid = New LayoutRegistro(7, "Unid", "Unidade de transporte: 1 - KG (Quilograma) 2 - M3 (metro cúbico) ou L (litro)",
-                                    False, 13, 0, 31, 31, LayoutRegistro.TipoCampo.Alfanumerico)
+                                    False, 1, 0, 31, 31, LayoutRegistro.TipoCampo.Alfanumerico)
 
     End Sub
 
