@@ -83,7 +83,7 @@ Public Class RegQuestRes
         ' Pads from 268 to 355 (268 + 88 - 1). Its width must shrink by whatever width is added to
         ' the fields before it.
         Filler = New LayoutRegistro(27, "Filler", "Preencher com espaços em branco", True, 88, 0, 268, 355, LayoutRegistro.TipoCampo.Alfanumerico)
-        NumLinha = New LayoutRegistro(28, "NumLinha", "Número da linha", True, 5, 0, 256, 360, LayoutRegistro.TipoCampo.Numerico)
+        NumLinha = New LayoutRegistro(28, "NumLinha", "Número da linha", True, 5, 0, 356, 360, LayoutRegistro.TipoCampo.Numerico)
 
     End Sub
 
