@@ -75,7 +75,7 @@ Namespace Utilitarios
             ' If this exception's message or its direct inner exception's message mentions
             ' SSL/TLS, the passed type is replaced with CertificadoDigital, even when
             ' ConexaoWebService was given. Deeper inner exceptions are not searched.
-            If Message.IndexOf("SSL/TLS") > 0 OrElse (InnerException IsNot Nothing AndAlso InnerException.Message.IndexOf("SSL/TLS") > 0) Then
+            If Message.IndexOf("SSL/TLS") >= 0 OrElse (InnerException IsNot Nothing AndAlso InnerException.Message.IndexOf("SSL/TLS") >= 0) Then
                 TipoErroUAUValue = ExceptionUAU.CertificadoDigital
             End If
             ' EErroUAUFiscal is true for any type but Indefinido, whether that type was passed in
