@@ -46,7 +46,7 @@ Public Class UAUFiscalUtilitarios
                     End If
                 Next
             End If
-            If TipoAvaliado = TipoCodigoBarrasGTIN.Indefinido Then
+            If TipoAvaliado = TipoCodigoBarrasGTIN.Indefinido OrElse CodigoBarrasLocal.Length <> TipoAvaliado Then
                 Return False
             End If
             Total = 0
