@@ -484,7 +484,7 @@ Namespace Validacoes
 
         Function FoiInformadoDescarregamento(Descarregamento As String) As Boolean
             ' A number of zero or less counts as not informed.
-            Return Descarregamento > 0
+            Return IsNumeric(Descarregamento) AndAlso Descarregamento > 0
         End Function
 
 #End Region
