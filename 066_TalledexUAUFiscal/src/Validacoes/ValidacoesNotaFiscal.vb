@@ -356,7 +356,7 @@ Namespace Validacoes
                         TempChave += CNPJEmpresaEscr.PadLeft(14, CChar("0"))
                         TempChave += Modelo.PadLeft(2, CChar("0"))
                         TempChave += Serie.PadLeft(3, CChar("0"))
-                        TempChave += NumeroNF.ToString.PadLeft(9, CChar("0"))
+                        TempChave += If(DesconsideraZeroEsq, CDbl(NumeroNF).ToString, NumeroNF.ToString).PadLeft(9, CChar("0"))
                         TempChave += tpEmis
                         ' CodControle comes from NumNf here. The default "0" never reaches this
                         ' line, because a zero NumNf stops generation.
