@@ -694,8 +694,8 @@ Namespace WsImaAbrasf203
         Private paginaField As String
 
         ''' <summary>
-        ''' Unlike its siblings this member has no XmlElement attribute. The serializer therefore
-        ''' applies its default element name and form here instead of Unqualified.
+        ''' Unlike its siblings this member is written in the XML signature namespace rather than
+        ''' as Unqualified.
         ''' </summary>
         Private signatureField As SignatureType
 
@@ -787,6 +787,8 @@ Namespace WsImaAbrasf203
             End Set
         End Property
 
+        '''<remarks/>
+        <System.Xml.Serialization.XmlElementAttribute([Namespace]:="http://www.w3.org/2000/09/xmldsig#")>  _
         Public Property Signature() As SignatureType
             Get
                 Return Me.signatureField
