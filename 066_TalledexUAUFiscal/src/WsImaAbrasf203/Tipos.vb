@@ -182,6 +182,7 @@ Partial Public Class ConsultarNfseFaixaConsultarNfseFaixaEnvio
     End Property
     
     '''<remarks/>
+    <System.Xml.Serialization.XmlElementAttribute("Signature", [Namespace]:="http://www.w3.org/2000/09/xmldsig#")>  _
     Public Property Signature() As SignatureType
         Get
             Return Me.signatureField
