@@ -177,8 +177,8 @@ Public Class GerDPI
             "   ON NotaFiscalTotalProduto.Empresa_nftp = NotasFiscais.Empresa_nf  " & vbCrLf &
             "   AND NotaFiscalTotalProduto.NumNf_nftp = NotasFiscais.Num_nf  " & vbCrLf &
             "WHERE EmpresaEscr_nf IN (" & empresas & ")   " & vbCrLf &
-            "   AND CONVERT(DATETIME, CONVERT(VARCHAR, DataSaiEnt_nf, 101)) BETWEEN '" & dtReferencia.ToString("yyyy") & "-" & dtReferencia.ToString("MM") & "-01'" & vbCrLf &
-            "   AND '" & dtReferencia.ToString("yyyy") & "-" & dtReferencia.ToString("MM") & "-" & DateTime.DaysInMonth(dtReferencia.Year, dtReferencia.Month) & "'" & vbCrLf &
+            "   AND CONVERT(DATETIME, CONVERT(VARCHAR, DataSaiEnt_nf, 101), 101) BETWEEN '" & dtReferencia.ToString("yyyyMM") & "01'" & vbCrLf &
+            "   AND '" & dtReferencia.ToString("yyyyMM") & DateTime.DaysInMonth(dtReferencia.Year, dtReferencia.Month) & "'" & vbCrLf &
             "   AND Tipo_nf IN(0, 2)  " & vbCrLf &
             "   AND NumNfAux_nf <> '0'  " & vbCrLf &
             "   AND Status_nf = 0  " & vbCrLf &
