@@ -388,8 +388,10 @@ Namespace NFSe.Estrutura
                         ' Each carriage return (code 13) becomes the four literal characters \s\n,
                         ' and every other character, line feeds included, is copied as is.
                         If caracter = vbCrLf OrElse Asc(caracter) = 13 Then
+                            If Len(valor) + 4 > 2000 Then Exit For
                             valor = valor & "\s\n"
                         Else
+                            If Len(valor) + 1 > 2000 Then Exit For
                             valor = valor & caracter
                         End If
                     Next
