@@ -681,26 +681,6 @@ Partial Public Class GerNotaFiscal
                 notasFiscaisEntrada.Query.AddResultColumn("PorcCofinsCredito_infep", "PorcCofinsDebito_infp")
                 notasFiscaisEntrada.Query.AddResultColumn("ValCofinsCredito_infep", "ValCofinsDebito_infp")
 
-                notasFiscaisEntrada.Query.AddResultExpression("STPis.Codigo_st", "CSTPis_infp")
-                notasFiscaisEntrada.Query.AddResultExpression("STCofins.Codigo_st", "CSTCofins_infp")
-
-                '########## Totais da Notas - Produto #######################
-
-                notasFiscaisEntrada.Query.AddResultExpression("COALESCE(ValTotServ_nfets, 0)", "ValTotServ_nfts")
-                ' Incoming invoices send 0 as the service discount, and their total subtracts only
-                ' the product discount.
-                notasFiscaisEntrada.Query.AddResultExpression("0", "ValDesconto_nfts")
-
-                notasFiscaisEntrada.Query.AddResultColumn("ValTotProd_nfetp", "ValTotProd_nftp")
-                notasFiscaisEntrada.Query.AddResultColumn("ValFrete_nfetp", "ValFrete_nftp")
-                notasFiscaisEntrada.Query.AddResultColumn("ValSeguro_nfetp", "ValSeguro_nftp")
-                notasFiscaisEntrada.Query.AddResultColumn("ValDesconto_nfetp", "ValDesconto_nftp")
-                notasFiscaisEntrada.Query.AddResultColumn("ValDespAcess_nfetp", "ValDespAcess_nftp")
-                notasFiscaisEntrada.Query.AddResultColumn("0", "ValCMSDesonerado_nftp")
-                notasFiscaisEntrada.Query.AddResultColumn("ValBaseIcms_nfetp", "ValBaseIcms_nftp")
-                notasFiscaisEntrada.Query.AddResultColumn("ValIcms_nfetp", "ValIcms_nftp")
-                notasFiscaisEntrada.Query.AddResultColumn("ValBaseIcmsSub_nfetp", "ValBaseIcmsSub_nftp")
-                notasFiscaisEntrada.Query.AddResultColumn("ValIcmsSub_nfetp", "ValIcmsSub_nftp")
                 notasFiscaisEntrada.Query.AddResultColumn("STCBS_infep", "STCBS_infp")
                 notasFiscaisEntrada.Query.AddResultColumn("NumSTCBS_infep", "NumSTCBS_infp")
                 notasFiscaisEntrada.Query.AddResultColumn("ClassTribCBS_infep", "ClassTribCBS_infp")
@@ -725,7 +705,27 @@ Partial Public Class GerNotaFiscal
                 notasFiscaisEntrada.Query.AddResultColumn("NULL", "ValCBSReg_infp")
                 notasFiscaisEntrada.Query.AddResultColumn("NULL", "ValIBSUFReg_infp")
                 notasFiscaisEntrada.Query.AddResultColumn("NULL", "ValIBSMunicipioReg_infp")
+                notasFiscaisEntrada.Query.AddResultExpression("STPis.Codigo_st", "CSTPis_infp")
+                notasFiscaisEntrada.Query.AddResultExpression("STCofins.Codigo_st", "CSTCofins_infp")
+
+                '########## Totais da Notas - Produto #######################
+
+                notasFiscaisEntrada.Query.AddResultExpression("COALESCE(ValTotServ_nfets, 0)", "ValTotServ_nfts")
+                ' Incoming invoices send 0 as the service discount, and their total subtracts only
+                ' the product discount.
+                notasFiscaisEntrada.Query.AddResultExpression("0", "ValDesconto_nfts")
+
+                notasFiscaisEntrada.Query.AddResultColumn("ValTotProd_nfetp", "ValTotProd_nftp")
+                notasFiscaisEntrada.Query.AddResultColumn("ValFrete_nfetp", "ValFrete_nftp")
+                notasFiscaisEntrada.Query.AddResultColumn("ValSeguro_nfetp", "ValSeguro_nftp")
+                notasFiscaisEntrada.Query.AddResultColumn("ValDesconto_nfetp", "ValDesconto_nftp")
+                notasFiscaisEntrada.Query.AddResultColumn("ValDespAcess_nfetp", "ValDespAcess_nftp")
+                notasFiscaisEntrada.Query.AddResultColumn("ValBaseIcms_nfetp", "ValBaseIcms_nftp")
+                notasFiscaisEntrada.Query.AddResultColumn("ValIcms_nfetp", "ValIcms_nftp")
+                notasFiscaisEntrada.Query.AddResultColumn("ValBaseIcmsSub_nfetp", "ValBaseIcmsSub_nftp")
+                notasFiscaisEntrada.Query.AddResultColumn("ValIcmsSub_nfetp", "ValIcmsSub_nftp")
                 notasFiscaisEntrada.Query.AddResultColumn("0", "ValICMSUFDest_nftp")
+                notasFiscaisEntrada.Query.AddResultColumn("0", "ValCMSDesonerado_nftp")
                 notasFiscaisEntrada.Query.AddResultColumn("0", "vFCPUFDestTotal")
                 notasFiscaisEntrada.Query.AddResultColumn("0", "vICMSUFRemetTotal")
                 notasFiscaisEntrada.Query.AddResultColumn("0", "ValICMSDiferido_nftp")
@@ -894,7 +894,7 @@ Partial Public Class GerNotaFiscal
 
                 '############################################# Tabela telefones das pessoas #######################################################################'
                 Dim SQL_PesTel As New StringBuilder
-                SQL_PesTel.Append("Select TOP 1 ddd_tel, fone_tel, pes_tel FROM PesTel")
+                SQL_PesTel.Append("SELECT ddd_tel, fone_tel, pes_tel FROM (SELECT ddd_tel, fone_tel, pes_tel, ROW_NUMBER() OVER (PARTITION BY pes_tel ORDER BY pes_tel) AS Ordem_tel FROM PesTel) AS Tel WHERE Ordem_tel = 1")
                 notasFiscaisEntrada.Joins.Add(SQL_PesTel.ToString(), "PesTel", DAL.JoinParameter.enumJoinType.RightJoin, True)
                 notasFiscaisEntrada.Joins("PesTel").AddJoinCondition(notasFiscaisEntrada.Joins("Pessoas"), _Pessoas.Parameters.Cod_pes, DAL.WhereParameter.Operand.Equal).JoinColumn = "Pes_tel"
 
