@@ -364,8 +364,9 @@ Public Class NFUtilitarios
         Try
 
             If File.Exists(NomeECaminho) Then
-                Dim sr As New StreamReader(NomeECaminho)
-                conteudo = sr.ReadToEnd
+                Using sr As New StreamReader(NomeECaminho)
+                    conteudo = sr.ReadToEnd
+                End Using
             End If
 
         Catch ex As Exception
@@ -535,7 +536,7 @@ Public Class NFUtilitarios
 
                     If FormatouComSucesso Then
                         If MinutosUTC > 0 Then
-                            DataHora.AddMinutes(MinutosUTC)
+                            DataHora = DataHora.AddMinutes(MinutosUTC)
                         End If
                         Campo = String.Format("{0}T{1}{2}", DataHora.ToString("yyyy-MM-dd"), DataHora.ToString("HH:mm:ss"), DataHora.ToString("zzz"))
                     End If
