@@ -328,7 +328,7 @@ Namespace NFSe.Modelos
             End Get
         End Property
 
-        Protected Const UserAgent As String = "User-Agent:  UAU/10.06 (compatible; UAU software empresarial versão 10.06)"
+        Protected Const UserAgent As String = "UAU/10.06 (compatible; UAU software empresarial versão 10.06)"
 
         ''' <summary>
         ''' Pendencies are added rather than returned early, so one call reports every missing field
