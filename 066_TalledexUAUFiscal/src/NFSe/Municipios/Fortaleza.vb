@@ -27,7 +27,7 @@ Namespace NFSe.Municipios
         ''' <summary>
         ''' Alterando o valor por padrão do atributo User-Agent
         ''' </summary>
-        Private Const UserAgent As String = "User-Agent:  UAU/10.06 (compatible; UAU software empresarial versão 10.06)"
+        Private Const UserAgent As String = "UAU/10.06 (compatible; UAU software empresarial versão 10.06)"
         Private WebServiceValue As WsFortalezaSefin.ServiceGinfesImplServiceService
         Private ReadOnly UrlWebServiceValue As String
 #End Region
