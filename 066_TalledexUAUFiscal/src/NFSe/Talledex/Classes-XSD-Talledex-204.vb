@@ -382,7 +382,7 @@ Namespace NFSe.Talledex
         End Property
         
         <System.Xml.Serialization.XmlIgnoreAttribute()>  _
-        Public Property ArquivoXMLSpecified() As Boolean
+        Public Property ArquivoXmlSpecified() As Boolean
             Get
                 Return Me.arquivoXmlValueSpecified
             End Get
