@@ -994,7 +994,7 @@ Public Class GerApuracaoIRPJCSLL
                     ' The detail key is read back the same way. rs holds it for all sales and
                     ' invoice inserts of this detail item, so it must be read before the next
                     ' detail insert.
-                    strSQL.AppendLine(" SELECT MAX(Num_aicv)  AS Num_aicv FROM ApuracaoIRPJCSLLValor ")
+                    strSQL.AppendLine("SELECT CAST(@@IDENTITY AS INT) AS Num_aicv ")
 
                     rs = ApuracaoIRPJValor.ExecuteSql(strSQL.ToString())
 
