@@ -235,7 +235,7 @@ Partial Public Class GerCodigoServicos
 													     UNION ALL 
 													    SELECT Num_csf, NumCimpCSLL_csf AS NumImposto, 4 tipoImpostoCad FROM CodigoServicoFiscal 
 													     UNION ALL 
-													    SELECT TOP 1 CodigoImposto.Num_csf, CodigoImposto.NumImposto, CodigoImposto.tipoImpostoCad
+													    SELECT IssAux.Num_csf, IssAux.NumImposto, IssAux.tipoImpostoCad FROM (SELECT TOP 1 CodigoImposto.Num_csf, CodigoImposto.NumImposto, CodigoImposto.tipoImpostoCad
                                                         FROM (
                                                                 SELECT {0} AS Num_csf, CodigoImposto.Num_Cimp NumImposto, 6 tipoImpostoCad, 0 ORIGEM
 														FROM CodigoImposto
@@ -248,7 +248,7 @@ Partial Public Class GerCodigoServicos
 													    SELECT Num_csf, NumCimpISS_csf AS NumImposto, 6 tipoImpostoCad, 1 ORIGEM 
                                                                 FROM CodigoServicoFiscal 
                                                                 WHERE Num_csf = {2} AND NumCimpISS_csf IS NOT NULL
-														) CodigoImposto ORDER BY CodigoImposto.ORIGEM
+														) CodigoImposto ORDER BY CodigoImposto.ORIGEM) AS IssAux
                                             UNION ALL
 		                                      SELECT Num_csf,NumCimpCBS_csf AS NumImposto,7 tipoImpostoCad FROM CodigoServicoFiscal
 		                                      UNION ALL
