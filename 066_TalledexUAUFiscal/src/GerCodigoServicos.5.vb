@@ -58,7 +58,7 @@ Partial Public Class GerCodigoServicos
                     Dim oBrowse As New CodigoServicoMunicipioEvents
                     oBrowse.Start(oRet.GetDataSet.Tables(0))
                     codigoSelecionado = oBrowse.LinhaSelecionada("CodServico_csfp").ToString().Trim()
-                    oRet.Filter = "CodServico_csfp = '" & codigoSelecionado & "'"
+                    oRet.Filter = "CodServico_csfp = '" & codigoSelecionado.Replace("'", "''") & "'"
                 End If
                 Return oRet
             End If
@@ -68,7 +68,7 @@ Partial Public Class GerCodigoServicos
                 Dim oBrowse As New CodigoServicoMunicipioEvents
                 oBrowse.Start(oRet.GetDataSet.Tables(0))
                 codigoSelecionado = oBrowse.LinhaSelecionada("CodServico_csfp").ToString().Trim()
-                oRet.Filter = "CodServico_csfp = '" & codigoSelecionado & "'"
+                oRet.Filter = "CodServico_csfp = '" & codigoSelecionado.Replace("'", "''") & "'"
             End If
             Return oRet
         Catch ex As Exception
