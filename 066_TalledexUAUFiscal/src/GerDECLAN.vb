@@ -174,8 +174,8 @@ Imports Talledex.UAU.Repositorio
             strSQL.AppendLine("INNER JOIN CFOP ")
             strSQL.AppendLine("	ON CFOP.CodFiscal_cfop = ItensNotaFiscalProduto.CFOP_infp ")
 
-            strSQL.AppendFormat("WHERE  EmpresaEscr_nf IN ({0}) ", empresas)
-            strSQL.AppendFormat("	AND YEAR(DataEmis_nf) = {0} ", anoBase)
+            strSQL.AppendFormat("WHERE  EmpresaEscr_nf IN ({0}) ", String.Join(",", empresas.Split(","c).Select(Function(e) CInt(e.Trim()).ToString()).ToArray()))
+            strSQL.AppendFormat("	AND YEAR(DataEmis_nf) = {0} ", CInt(anoBase))
 
             strSQL.AppendLine("	AND Especie_nf = 'NF' ")
 			strSQL.AppendLine("	AND Tipo_nf IN (0, 2)  ")
@@ -185,7 +185,7 @@ Imports Talledex.UAU.Repositorio
             strSQL.AppendFormat("    AND Tipo_cfop = {0} ", saidaDentroForaEstado)
 
             If cfops <> "" Then
-                strSQL.AppendFormat("    AND CFOP_infp IN ('{0}') ", cfops)
+                strSQL.AppendFormat("    AND CFOP_infp IN ('{0}') ", String.Join("','", cfops.Split(New String() {"','"}, StringSplitOptions.None).Select(Function(c) c.Replace("'", "''")).ToArray()))
             End If
 
             daoNFSQL.loadDefaultView(strSQL.ToString)
@@ -226,9 +226,9 @@ Imports Talledex.UAU.Repositorio
             strSql.AppendLine("	AND NotaFiscalEntTotalProduto.NumNfe_nfetp = NotasFiscaisEnt.Num_nfe ")
             strSql.AppendLine("INNER JOIN CFOP ")
             strSql.AppendLine("	ON CFOP.CodFiscal_cfop = ItensNotaFiscalEntProduto.CFOP_infep ")
-            strSql.AppendFormat("WHERE EmpresaEscr_nfe IN ({0}) ", Empresas)
+            strSql.AppendFormat("WHERE EmpresaEscr_nfe IN ({0}) ", String.Join(",", Empresas.Split(","c).Select(Function(e) CInt(e.Trim()).ToString()).ToArray()))
 
-            strSql.AppendFormat("	AND YEAR(DataSaiEnt_nfe) = {0} ", anoBase)
+            strSql.AppendFormat("	AND YEAR(DataSaiEnt_nfe) = {0} ", CInt(anoBase))
             strSql.AppendLine("    AND Especie_nfe = 'NF' ")
 
             strSql.AppendLine("	AND Tipo_nfe IN (0, 2) ")
@@ -236,7 +236,7 @@ Imports Talledex.UAU.Repositorio
 
             If cfops <> "" Then
 
-                strSql.AppendFormat("    AND CFOP_infep IN ('{0}') ", cfops)
+                strSql.AppendFormat("    AND CFOP_infep IN ('{0}') ", String.Join("','", cfops.Split(New String() {"','"}, StringSplitOptions.None).Select(Function(c) c.Replace("'", "''")).ToArray()))
 
             End If
 
@@ -275,8 +275,8 @@ Imports Talledex.UAU.Repositorio
             strSQL.AppendLine("	AND NotaFiscalTotalProduto.NumNf_nftp = NotasFiscais.Num_nf ")
             strSQL.AppendLine("INNER JOIN CFOP ")
             strSQL.AppendLine("	ON CFOP.CodFiscal_cfop = ItensNotaFiscalProduto.CFOP_infp ")
-            strSQL.AppendFormat("WHERE  EmpresaEscr_nf IN ({0}) ", empresas)
-            strSQL.AppendFormat("	AND YEAR(DataEmis_nf) = {0} ", anoBase)
+            strSQL.AppendFormat("WHERE  EmpresaEscr_nf IN ({0}) ", String.Join(",", empresas.Split(","c).Select(Function(e) CInt(e.Trim()).ToString()).ToArray()))
+            strSQL.AppendFormat("	AND YEAR(DataEmis_nf) = {0} ", CInt(anoBase))
             strSQL.AppendFormat("	AND MONTH(DataEmis_nf) = {0} ", mesAnoBase)
             strSQL.AppendLine("	AND Especie_nf = 'NF' ")
             strSQL.AppendLine("	AND Tipo_nf IN (0, 2) ")
@@ -285,7 +285,7 @@ Imports Talledex.UAU.Repositorio
             strSQL.AppendLine("    AND Status_nf = 0 ")
             If cfops <> "" Then
 
-                strSQL.AppendFormat("    AND CFOP_infp IN ('{0}') ", cfops)
+                strSQL.AppendFormat("    AND CFOP_infp IN ('{0}') ", String.Join("','", cfops.Split(New String() {"','"}, StringSplitOptions.None).Select(Function(c) c.Replace("'", "''")).ToArray()))
 
             End If
 
