@@ -1524,6 +1524,9 @@ Namespace NFe.Estrutura
                             Return False
                         End If
                         DocumentoXML = Me.ValidarDocumentoXML(Me.ServicosInfo.ServicoCancelamentoNFe.DocumentoXMLEnvio, Servico)
+                        If DocumentoXML Is Nothing Then
+                            Return False
+                        End If
                         Call ServicosSefaz.AssinarDocumentoXML(Servico, DocumentoXML, Me.CertificadoDigital)
                         Me.ServicosInfo.ServicoCancelamentoNFe.DocumentoXMLEnvio = DocumentoXML
                 End Select
