@@ -210,7 +210,7 @@ Namespace EFDREINF.Utils
             ' The number is normalised first, so a punctuated CNPJ without a hyphen still reaches
             ' 14 characters and is cut to its first 8.
             Dim CnpjFormatado As String = ReinfUtil.FormatarCNPJPadraoREINF(CNPJ)
-            If CnpjFormatado.Length = 14 Then
+            If CnpjFormatado.Replace("-", "").Length = 14 Then
                 Return CnpjFormatado.Substring(0, 8)
             End If
 
