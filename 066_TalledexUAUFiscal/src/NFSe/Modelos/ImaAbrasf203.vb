@@ -7,7 +7,7 @@ Namespace NFSe.Modelos
         Inherits Global.Talledex.UAU.Fiscal.NFSe.Estrutura.TalledexServicosNFSeVersao1
         Implements Global.Talledex.UAU.Fiscal.NFSe.Interfaces.IWebServerNFSe
 
-        Private Const _USER_AGENT As String = "User-Agent:  UAU/10.06 (compatible; UAU software empresarial versão 10.06)"
+        Private Const _USER_AGENT As String = "UAU/10.06 (compatible; UAU software empresarial versão 10.06)"
 
         Private ReadOnly _UrlWebServiceValue As String
         Private ReadOnly _SerializadorXML As Global.Talledex.UAU.Comp.Utilitarios.Web.XML.XMLSerializador
