@@ -4,6 +4,8 @@
 ' with an ICMS base must carry an ICMS rate. A note added to an electronic invoice (066 GerNotaFiscal) goes
 ' below the one it already holds. A refused service line keeps the invoice refused when a valid line follows it;
 ' dropping an incoming invoice's other obligations keeps its observations; a CT-e event is written with its detail.
+' Asking only for the SQL that unlinks invoice instalments deletes nothing; the IRPJ/CSLL sum of earlier quarters runs
+' under the Brazilian culture; an NF-e key built from a number with leading zeros keeps 44 digits.
 Imports System.Xml
 Imports Talledex.UAU.Fiscal
 
@@ -135,5 +137,50 @@ Public Class FiscalTests
         Call New Serialization.XmlSerializer(GetType(CTe.Classes.Serializar.TEventoCTe)).Serialize(texto, evento)
 
         Assert.Contains("detEvento", texto.ToString())
+    End Sub
+
+    ''' <summary>
+    ''' 066 GerNotaFiscal.ExcluirVinculoNotaVendaParcelaPorChave with executar False returns the DELETE text
+    ''' and leaves the instalment link in place.
+    ''' </summary>
+    <Fact>
+    Public Sub ExcluirVinculoSemExecutarSoDevolveOComando()
+        _banco.Executar("INSERT INTO VinculoNotaVendaParcela (Empresa_vnvp, ObraVend_vnvp, NumVend_vnvp, TipoParc_vnvp, NumParc_vnvp, NumParcGer_vnvp) VALUES (24601, 'OB1', 1, 'P', 3, 1)")
+
+        Dim comando As String = New GerNotaFiscal().ExcluirVinculoNotaVendaParcelaPorChave(24601, "OB1", 1, "'|P|3|1|'", False)
+
+        Assert.StartsWith("DELETE", comando.Trim())
+        Assert.Equal(1, CInt(_banco.Consultar("SELECT COUNT(*) FROM VinculoNotaVendaParcela WHERE Empresa_vnvp = 24601")))
+    End Sub
+
+    ''' <summary>
+    ''' 066 GerApuracaoIRPJCSLL.ConsultarReceitaOperacionalAnterior under pt-BR sums the earlier quarter whose
+    ''' base percentages match.
+    ''' </summary>
+    <Fact>
+    Public Sub ReceitaOperacionalAnteriorSomadaComCulturaBrasileira()
+        _banco.Executar("INSERT INTO ApuracaoIRPJCSLL (Empresa_aic, Ano_aic, Periodo_aic) VALUES (24602, 2024, 1)")
+        _banco.Executar("INSERT INTO ApuracaoIRPJCSLLValor (NumAic_aicv, Mes_aicv, ValRecOperacional_aicv, ValExclusao_aicv, PorcBaseIRPJ_aicv, PorcBaseCSLL_aicv) SELECT Num_aic, 1, 1000, 100, 1.6, 2.88 FROM ApuracaoIRPJCSLL WHERE Empresa_aic = 24602")
+        Dim cultura = Threading.Thread.CurrentThread.CurrentCulture
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("pt-BR")
+        Try
+            Assert.Equal(900.0, New GerApuracaoIRPJCSLL().ConsultarReceitaOperacionalAnterior(24602, 2024, 2, 1.6, 2.88))
+        Finally
+            Threading.Thread.CurrentThread.CurrentCulture = cultura
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' 066 ValidacoesNotaFiscal.ValidaChaveNFe, told to ignore leading zeros, builds a 44-digit key with the
+    ''' number in nine digits.
+    ''' </summary>
+    <Fact>
+    Public Sub ChaveDaNFeComZerosAEsquerdaTem44Digitos()
+        Dim mensagem As String = ""
+        Dim chave As String = ""
+
+        Assert.True(New Validacoes.ValidacoesNotaFiscal().ValidaChaveNFe(mensagem, "52", "2024-01-15", "12345678000195", "55", "1", "0000000123", "1", 77, chave, DesconsideraZeroEsq:=True), mensagem)
+        Assert.Equal(44, chave.Length)
+        Assert.Equal("000000123", chave.Substring(25, 9))
     End Sub
 End Class
