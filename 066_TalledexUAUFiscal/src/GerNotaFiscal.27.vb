@@ -287,8 +287,6 @@ Partial Public Class GerNotaFiscal
             RetornoItemProduto.ValICMSUFDest_infp = ItemProduto.ValICMSUFDest_infp
             RetornoItemProduto.PorcICMSDiferido_infp = ItemProduto.PorcICMSDiferido_infp
             RetornoItemProduto.ValICMSDiferido_infp = ItemProduto.ValICMSDiferido_infp
-            If Not ItemProduto.IsColumnNullBase(ItemProduto.ColumnNames.CodigoTbfi_infp) Then RetornoItemProduto.CodigoTbfi_infp = ItemProduto.CodigoTbfi_infp
-            If Not ItemProduto.IsColumnNullBase(ItemProduto.ColumnNames.ValCMSDesonerado_infp) Then RetornoItemProduto.ValCMSDesonerado_infp = ItemProduto.ValCMSDesonerado_infp
 
 
             ' The CBS/IBS classification comes as four code/id pairs: the main situation and
