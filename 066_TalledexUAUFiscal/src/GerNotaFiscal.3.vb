@@ -330,7 +330,7 @@ Partial Public Class GerNotaFiscal
             ' passed, separators included. The literal "null", in any case, writes an empty string
             ' rather than a database NULL. Any other value without digits leaves the column
             ' unchanged.
-            If Not String.IsNullOrEmpty(ChaveNFe_nfe) AndAlso Not String.IsNullOrEmpty(Utilitarios.NFUtilitarios.SomenteNumeros(ChaveNFe_nfe)) Then
+            If Not String.IsNullOrEmpty(Utilitarios.NFUtilitarios.SomenteNumeros(ChaveNFe_nfe)) Then
                 sql.AppendFormat("{0} ChaveNFe_nfe = @ChaveNFe_nfe", sepVirg)
                 objParam.Add(_NotaFiscalElet.Parameters.ChaveNFe_nfe, ChaveNFe_nfe)
                 sepVirg = ","
