@@ -1,4 +1,3 @@
-Imports System.Linq
 Imports Microsoft.Win32
 
 ''' <summary>
@@ -15,23 +14,11 @@ Public Class GetDotNetVersion
         Try
             ' Versions are compared part by part. A missing part, or a version that is not found,
             ' counts as 0. An equal value counts as valid.
-            Dim instalada As Long() = PartesVersao(GetVersaoFrameWorkValida())
-            Dim requerida As Long() = PartesVersao(value)
-            For i As Integer = 0 To Math.Max(instalada.Length, requerida.Length) - 1
-                Dim x As Long = If(i < instalada.Length, instalada(i), 0L)
-                Dim y As Long = If(i < requerida.Length, requerida(i), 0L)
-                If x <> y Then Return x > y
-            Next
-            Return True
+            Return CompararVersoes(GetVersaoFrameWorkValida(), If(value, "")) >= 0
         Catch ex As Exception
             Throw
         End Try
 
-    End Function
-
-    Private Shared Function PartesVersao(texto As String) As Long()
-        Dim limpo As String = New String(If(texto, "").Where(Function(c) (c >= "0"c AndAlso c <= "9"c) OrElse c = "."c).ToArray())
-        Return limpo.Split(New Char() {"."c}, StringSplitOptions.RemoveEmptyEntries).Select(Function(p) CLng(p)).ToArray()
     End Function
 
     ''' <summary>
