@@ -89,7 +89,6 @@ Public Class DownloadCTe
         Try
             Dim ParserHtml As New HtmlParsing
             Dim CaptchaImagem As New Talledex.UAU.WUI.Captcha.CaptchaImagem()
-            Dim paginasComErro As Integer = 0
 
             docHtml.SetHtml(GetPaginaDeConsulta())
 
