@@ -24,7 +24,7 @@ Public Class ConsultarListaPrecoReferenciaRequestValidation
 
             RuleFor(Function(c) c.FornecedorCNPJ).
             NotEmpty().
-            Matches("^[0-9]*[1-9][0-9]*$").
+            Matches(RegrasValidacao.Padroes.NUMERICO_MAIOR_QUE_ZERO).
             WithMessage("O CNPJ do fornecedor deve ser numérico e maior que zero.")
 
         End Sub)

@@ -25,7 +25,7 @@ Namespace UAUApi.Models.Medicao
             ' A tax ID is checked only when one is sent. It must have 11 to 14 characters, which
             ' covers an 11-digit CPF and a 14-digit CNPJ.
             [When](Function(c) Not String.IsNullOrEmpty(c.CNPJFornecedor), Sub()
-                                                                             RuleFor(Function(c) c.CNPJFornecedor).Matches("^[0-9]*[1-9][0-9]*$").
+                                                                             RuleFor(Function(c) c.CNPJFornecedor).Matches(RegrasValidacao.Padroes.NUMERICO_MAIOR_QUE_ZERO).
                                                                          WithMessage("O CNPJ/CPF deve ser numérico e maior que zero.").
                                                                              MinimumLength(11).
                                                                          WithMessage("CNPJ/CPF informado não correponde a um número válido. Ele deve possuir de 11 a 14 caracteres.").

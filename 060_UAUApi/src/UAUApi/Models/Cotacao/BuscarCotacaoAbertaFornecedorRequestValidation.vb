@@ -11,7 +11,7 @@ Public Class BuscarCotacaoAbertaFornecedorRequestValidation
         ' value is present.
         [When](Function(c) IsNothing(c.cnpj), Sub() RuleFor(Function(c) c.cnpj).NotEmpty().WithMessage("O CNPJ deve ser informado."))
 
-        [When](Function(c) Not IsNothing(c.cnpj), Sub() RuleFor(Function(c) c.cnpj).Matches("^[0-9]*[1-9][0-9]*$").WithMessage("O CNPJ deve ser numérico e maior que zero."))
+        [When](Function(c) Not IsNothing(c.cnpj), Sub() RuleFor(Function(c) c.cnpj).Matches(RegrasValidacao.Padroes.NUMERICO_MAIOR_QUE_ZERO).WithMessage("O CNPJ deve ser numérico e maior que zero."))
 
         ' The two length checks are separate rules. So 13 characters report only the minimum
         ' message, 15 report only the maximum one, and exactly 14 pass both.

@@ -72,7 +72,7 @@ Namespace UAUApi.Models.Medicao
                 Return Not IsNothing(c.CNPJContratado)
                 End Function, _
                 Function()
-                    Return RuleFor(Function(c As ConsultarMedicaoCompletaRequest) c.CNPJContratado).Matches("^[0-9]*[1-9][0-9]*$").WithMessage("O CNPJ/CPF deve ser numérico e maior que zero.")
+                    Return RuleFor(Function(c As ConsultarMedicaoCompletaRequest) c.CNPJContratado).Matches(RegrasValidacao.Padroes.NUMERICO_MAIOR_QUE_ZERO).WithMessage("O CNPJ/CPF deve ser numérico e maior que zero.")
                 End Function)
 
             [When]( _
@@ -99,7 +99,7 @@ Namespace UAUApi.Models.Medicao
                 Return Not IsNothing(c.CNPJFornecedor)
                 End Function, _
                 Function()
-                    Return RuleFor(Function(c As ConsultarMedicaoCompletaRequest) c.CNPJFornecedor).Matches("^[0-9]*[1-9][0-9]*$").WithMessage("O CNPJ/CPF deve ser numérico e maior que zero.")
+                    Return RuleFor(Function(c As ConsultarMedicaoCompletaRequest) c.CNPJFornecedor).Matches(RegrasValidacao.Padroes.NUMERICO_MAIOR_QUE_ZERO).WithMessage("O CNPJ/CPF deve ser numérico e maior que zero.")
                 End Function)
 
             [When]( _
