@@ -71,10 +71,17 @@ Public Class LoginParametrosRequestValidation
     Inherits AbstractValidator(Of AutenticarUsuarioRequest)
 
     Public Sub New()
+        RegraSenha(RuleFor(Function(x) x.Senha))
+    End Sub
+
+    ''' <summary>
+    ''' The password rule, shared with LoginPocketParametrosRequestValidation.
+    ''' </summary>
+    Friend Shared Function RegraSenha(Of T)(regra As IRuleBuilder(Of T, String)) As IRuleBuilderOptions(Of T, String)
         ' A null password fails both NotNull and NotEmpty. MinimumLength(3) rejects "ab" (2
         ' characters) and accepts "abc".
-        RuleFor(Function(x) x.Senha).NotNull.WithMessage("A senha não pode ser vazia.").NotEmpty.WithMessage("A senha do login não pode estar em branco").MinimumLength(3).WithMessage("A Senha deve ter no minímo 3 caracteres")
-    End Sub
+        Return regra.NotNull.WithMessage("A senha não pode ser vazia.").NotEmpty.WithMessage("A senha do login não pode estar em branco").MinimumLength(3).WithMessage("A Senha deve ter no minímo 3 caracteres")
+    End Function
 
     Private Function DomainExists(propertyname As String) As Boolean
         Return False
@@ -86,7 +93,7 @@ Friend Class LoginPocketParametrosRequestValidation
     Inherits AbstractValidator(Of AutenticarUsuarioPocketRequest)
 
     Public Sub New()
-        RuleFor(Function(x) x.Senha).NotNull.WithMessage("A senha não pode ser vazia.").NotEmpty.WithMessage("A senha do login não pode estar em branco").MinimumLength(3).WithMessage("A Senha deve ter no minímo 3 caracteres")
+        LoginParametrosRequestValidation.RegraSenha(RuleFor(Function(x) x.Senha))
     End Sub
 End Class
 End Namespace
