@@ -200,10 +200,10 @@ Namespace NFe.CCe
 
                 If Not ServicosCCe.ServicoConsultarNFe() Then Return False
 
-                ' Line breaks (CR/LF pairs and lone CR or LF) are stripped only from the text that
-                ' is sent. The text stored by GravarDadosCCe keeps its line breaks, and that stored
-                ' text is what the next call compares against.
-                ServicosCCe.ServicoCartaCorrecaoEnviar(NovoTextoCorrecao.Replace(Chr(13) & Chr(10), "").Replace(Chr(13), "").Replace(Chr(10), ""), NumeroSequenciaCartaCorrecao, GravarArquivo)
+                ' Every CR and LF (so CR/LF pairs too) is stripped only from the text that is sent.
+                ' The text stored by GravarDadosCCe keeps its line breaks, and that stored text is
+                ' what the next call compares against.
+                ServicosCCe.ServicoCartaCorrecaoEnviar(NovoTextoCorrecao.Replace(Chr(13), "").Replace(Chr(10), ""), NumeroSequenciaCartaCorrecao, GravarArquivo)
 
                 ' This must be captured before GravarDadosCCe runs, because that method decides
                 ' from this value whether to store the correction.
