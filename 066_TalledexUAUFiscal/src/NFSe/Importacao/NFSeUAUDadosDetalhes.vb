@@ -103,22 +103,7 @@ Public Class NFSeUAUDadosDetalhes
     ''' </summary>
     Public ReadOnly Property NotaFiscalDataSaiEnt_nfse() As Date
         Get
-            If Not NFSeImportada.DtEmissaoSpecified Then
-                Return Date.MinValue
-            End If
-
-            '2017-03-01T18:26:56.784
-            If NFSeImportada.DtEmissao.IndexOf("T") > -1 Then
-                Dim dataNota() As String
-                Dim horaNota() As String
-
-                dataNota = NFSeImportada.DtEmissao.Split("T"c)(0).Split("-"c)
-                horaNota = NFSeImportada.DtEmissao.Split("T"c)(1).Split("Z"c, "z"c, "+"c, "-"c)(0).Split(":"c)
-
-                Return New Date(dataNota(0), dataNota(1), dataNota(2), horaNota(0), horaNota(1), If(horaNota.Length > 2, horaNota(2).Split("."c)(0), "0"))
-            End If
-
-            Return Date.MinValue
+            Return NotaFiscalDataEmis_nfse
         End Get
     End Property
 
