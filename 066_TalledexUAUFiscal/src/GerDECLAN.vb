@@ -118,7 +118,7 @@ Imports Talledex.UAU.Repositorio
             strSql.AppendLine("	AND NotaFiscalEntTotalProduto.NumNfe_nfetp = NotasFiscaisEnt.Num_nfe ")
             strSql.AppendLine("INNER JOIN CFOP ")
             strSql.AppendLine("	ON CFOP.CodFiscal_cfop = ItensNotaFiscalEntProduto.CFOP_infep ")
-            strSql.AppendFormat("WHERE EmpresaEscr_nfe IN ({0}) ", String.Join(",", empresas.Split(","c).Select(Function(e) CInt(e.Trim()).ToString()).ToArray()))
+            strSql.AppendFormat("WHERE EmpresaEscr_nfe IN ({0}) ", ListaEmpresasSql(empresas))
 
             strSql.AppendFormat("	AND YEAR(DataSaiEnt_nfe) = {0} ", CInt(anoBase))
             strSql.AppendLine("    AND Especie_nfe = 'NF' ")
@@ -129,7 +129,7 @@ Imports Talledex.UAU.Repositorio
             strSql.AppendFormat("    AND Tipo_cfop = {0} ", entDentroForaEstado)
 
             If cfops <> "" Then
-                strSql.AppendFormat("    AND CFOP_infep IN ('{0}')", String.Join("','", cfops.Split(New String() {"','"}, StringSplitOptions.None).Select(Function(c) c.Replace("'", "''")).ToArray()))
+                strSql.AppendFormat("    AND CFOP_infep IN ('{0}')", ListaCfopsSql(cfops))
             End If
 
             nfeDAO.loadDefaultView(strSql.ToString)
@@ -174,7 +174,7 @@ Imports Talledex.UAU.Repositorio
             strSQL.AppendLine("INNER JOIN CFOP ")
             strSQL.AppendLine("	ON CFOP.CodFiscal_cfop = ItensNotaFiscalProduto.CFOP_infp ")
 
-            strSQL.AppendFormat("WHERE  EmpresaEscr_nf IN ({0}) ", String.Join(",", empresas.Split(","c).Select(Function(e) CInt(e.Trim()).ToString()).ToArray()))
+            strSQL.AppendFormat("WHERE  EmpresaEscr_nf IN ({0}) ", ListaEmpresasSql(empresas))
             strSQL.AppendFormat("	AND YEAR(DataEmis_nf) = {0} ", CInt(anoBase))
 
             strSQL.AppendLine("	AND Especie_nf = 'NF' ")
@@ -185,7 +185,7 @@ Imports Talledex.UAU.Repositorio
             strSQL.AppendFormat("    AND Tipo_cfop = {0} ", saidaDentroForaEstado)
 
             If cfops <> "" Then
-                strSQL.AppendFormat("    AND CFOP_infp IN ('{0}') ", String.Join("','", cfops.Split(New String() {"','"}, StringSplitOptions.None).Select(Function(c) c.Replace("'", "''")).ToArray()))
+                strSQL.AppendFormat("    AND CFOP_infp IN ('{0}') ", ListaCfopsSql(cfops))
             End If
 
             daoNFSQL.loadDefaultView(strSQL.ToString)
@@ -226,7 +226,7 @@ Imports Talledex.UAU.Repositorio
             strSql.AppendLine("	AND NotaFiscalEntTotalProduto.NumNfe_nfetp = NotasFiscaisEnt.Num_nfe ")
             strSql.AppendLine("INNER JOIN CFOP ")
             strSql.AppendLine("	ON CFOP.CodFiscal_cfop = ItensNotaFiscalEntProduto.CFOP_infep ")
-            strSql.AppendFormat("WHERE EmpresaEscr_nfe IN ({0}) ", String.Join(",", Empresas.Split(","c).Select(Function(e) CInt(e.Trim()).ToString()).ToArray()))
+            strSql.AppendFormat("WHERE EmpresaEscr_nfe IN ({0}) ", ListaEmpresasSql(Empresas))
 
             strSql.AppendFormat("	AND YEAR(DataSaiEnt_nfe) = {0} ", CInt(anoBase))
             strSql.AppendLine("    AND Especie_nfe = 'NF' ")
@@ -236,7 +236,7 @@ Imports Talledex.UAU.Repositorio
 
             If cfops <> "" Then
 
-                strSql.AppendFormat("    AND CFOP_infep IN ('{0}') ", String.Join("','", cfops.Split(New String() {"','"}, StringSplitOptions.None).Select(Function(c) c.Replace("'", "''")).ToArray()))
+                strSql.AppendFormat("    AND CFOP_infep IN ('{0}') ", ListaCfopsSql(cfops))
 
             End If
 
@@ -275,7 +275,7 @@ Imports Talledex.UAU.Repositorio
             strSQL.AppendLine("	AND NotaFiscalTotalProduto.NumNf_nftp = NotasFiscais.Num_nf ")
             strSQL.AppendLine("INNER JOIN CFOP ")
             strSQL.AppendLine("	ON CFOP.CodFiscal_cfop = ItensNotaFiscalProduto.CFOP_infp ")
-            strSQL.AppendFormat("WHERE  EmpresaEscr_nf IN ({0}) ", String.Join(",", empresas.Split(","c).Select(Function(e) CInt(e.Trim()).ToString()).ToArray()))
+            strSQL.AppendFormat("WHERE  EmpresaEscr_nf IN ({0}) ", ListaEmpresasSql(empresas))
             strSQL.AppendFormat("	AND YEAR(DataEmis_nf) = {0} ", CInt(anoBase))
             strSQL.AppendFormat("	AND MONTH(DataEmis_nf) = {0} ", mesAnoBase)
             strSQL.AppendLine("	AND Especie_nf = 'NF' ")
@@ -285,7 +285,7 @@ Imports Talledex.UAU.Repositorio
             strSQL.AppendLine("    AND Status_nf = 0 ")
             If cfops <> "" Then
 
-                strSQL.AppendFormat("    AND CFOP_infp IN ('{0}') ", String.Join("','", cfops.Split(New String() {"','"}, StringSplitOptions.None).Select(Function(c) c.Replace("'", "''")).ToArray()))
+                strSQL.AppendFormat("    AND CFOP_infp IN ('{0}') ", ListaCfopsSql(cfops))
 
             End If
 
@@ -658,6 +658,22 @@ Imports Talledex.UAU.Repositorio
         Catch ex As Exception
             Throw
         End Try
+    End Function
+
+    ''' <summary>
+    ''' Rebuilds a comma-separated company list for an IN clause: each item is trimmed and
+    ''' converted with CInt, so only numbers reach the SQL text.
+    ''' </summary>
+    Private Shared Function ListaEmpresasSql(ByVal empresas As String) As String
+        Return String.Join(",", empresas.Split(","c).Select(Function(e) CInt(e.Trim()).ToString()).ToArray())
+    End Function
+
+    ''' <summary>
+    ''' Rebuilds a CFOP list given as 5101','5102 (the caller's quote-comma-quote separators)
+    ''' with any other single quote doubled, so it stays inside IN ('...').
+    ''' </summary>
+    Private Shared Function ListaCfopsSql(ByVal cfops As String) As String
+        Return String.Join("','", cfops.Split(New String() {"','"}, StringSplitOptions.None).Select(Function(c) c.Replace("'", "''")).ToArray())
     End Function
 
 #Region "   COMObjects   "
