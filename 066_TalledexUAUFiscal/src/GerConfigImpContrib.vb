@@ -67,7 +67,7 @@ Public Class GerConfigImpContrib
             ' Style 104 reads the text as dd.mm.yyyy, and the DATE type drops the time of day.
             ' Single quotes in the user name are doubled so it stays one SQL literal, e.g. a'b
             ' becomes a''b.
-            strSQL.AppendLine($"PorcParceria_cspc, GerarReceitaFutura_cspc, ApuracaoReceitaBruta_cspc, CodigoReceita_cspc, AtivoInat_cspc, CONVERT(DATE, '{DateTime.Now.ToString("dd.MM.yyyy", Globalization.CultureInfo.InvariantCulture)}', 104), '{Replace(usuarioLogado, "'", "''")}', NULL, PeriodoApuracao_cspc, ")
+            strSQL.AppendLine($"PorcParceria_cspc, GerarReceitaFutura_cspc, ApuracaoReceitaBruta_cspc, CodigoReceita_cspc, AtivoInat_cspc, {DataAtualSql()}, '{Replace(usuarioLogado, "'", "''")}', NULL, PeriodoApuracao_cspc, ")
             strSQL.AppendLine("PercentualCisao_cspc, DataSituacaoEspecial_cspc, EstimativaLucroRealAnual_cspc, PorcAliqIRPJ_cspc, PorcAliqCSLL_cspc, ValLimiteAdicIRPJ_cspc, PorcAliqAdicIRPJ_cspc, ")
             ' Padrao_cspc is forced to 0, so the copy never takes over the default flag from its
             ' source.
@@ -113,7 +113,7 @@ Public Class GerConfigImpContrib
         Try
             ' This INSERT has no column list. Order: number, CAP, date, user, revenue type.
             strSQL.AppendLine("INSERT INTO ConfigSpedPisCofinsControleFinanceiro ")
-            strSQL.AppendLine($"SELECT {novaConfiguracao}, CAP_ccap, CONVERT(DATE, '{DateTime.Now.ToString("dd.MM.yyyy", Globalization.CultureInfo.InvariantCulture)}', 104), '{Replace(usuarioLogado, "'", "''")}', TipoReceita_ccap ")
+            strSQL.AppendLine($"SELECT {novaConfiguracao}, CAP_ccap, {DataAtualSql()}, '{Replace(usuarioLogado, "'", "''")}', TipoReceita_ccap ")
             strSQL.AppendLine("FROM ConfigSpedPisCofinsControleFinanceiro ")
             strSQL.AppendLine($"WHERE NumCspc_ccap = {configuracao} ")
 
@@ -133,7 +133,7 @@ Public Class GerConfigImpContrib
             ' The user comes before the date here, the reverse of the other tables, to follow this
             ' table's column order.
             strSQL.AppendLine($"SELECT {novaConfiguracao}, CodigoDem_cdemp, Parte_cdemp, TipoDemonstrativo_cdemp, '{Replace(usuarioLogado, "'", "''")}', ")
-            strSQL.AppendLine($"CONVERT(DATE, '{DateTime.Now.ToString("dd.MM.yyyy", Globalization.CultureInfo.InvariantCulture)}', 104), TipoLancamento_cdemp, CNAE_cdemp ")
+            strSQL.AppendLine($"{DataAtualSql()}, TipoLancamento_cdemp, CNAE_cdemp ")
             strSQL.AppendLine("FROM ConfigSPEDPisCofinsDemonstrativoParte ")
             strSQL.AppendLine($"WHERE NumCspc_cdemp = {configuracao} ")
 
@@ -226,7 +226,7 @@ Public Class GerConfigImpContrib
         Try
             ' This INSERT has no column list. Order: number, CAP, transfer type, date, user.
             strSQL.AppendLine("INSERT INTO ConfigSPEDPisCofinsCAP ")
-            strSQL.AppendLine($"SELECT {novaConfiguracao}, CAP_cspcc, TipoRepasse_cspcc, CONVERT(DATE, '{DateTime.Now.ToString("dd.MM.yyyy", Globalization.CultureInfo.InvariantCulture)}', 104), '{Replace(usuarioLogado, "'", "''")}' ")
+            strSQL.AppendLine($"SELECT {novaConfiguracao}, CAP_cspcc, TipoRepasse_cspcc, {DataAtualSql()}, '{Replace(usuarioLogado, "'", "''")}' ")
             strSQL.AppendLine("FROM ConfigSPEDPisCofinsCAP ")
             strSQL.AppendLine($"WHERE NumCspc_cspcc = {configuracao} ")
 
@@ -246,7 +246,7 @@ Public Class GerConfigImpContrib
             ' revenue accounts, date, user.
             strSQL.AppendLine("INSERT INTO ConfigSPEDPisCofinsConta ")
             strSQL.AppendLine($"SELECT {novaConfiguracao}, CAP_cspcc, AnoPlc_cspcc, NumMscPlc_cspcc, ContaRecOperacional_cspcc, ")
-            strSQL.AppendLine($"ContaRecFinanceira_cspcc, CONVERT(DATE, '{DateTime.Now.ToString("dd.MM.yyyy", Globalization.CultureInfo.InvariantCulture)}', 104), '{Replace(usuarioLogado, "'", "''")}' ")
+            strSQL.AppendLine($"ContaRecFinanceira_cspcc, {DataAtualSql()}, '{Replace(usuarioLogado, "'", "''")}' ")
             strSQL.AppendLine("FROM ConfigSPEDPisCofinsConta ")
             strSQL.AppendLine($"WHERE NumCspc_cspcc = {configuracao} ")
 
@@ -315,7 +315,7 @@ Public Class GerConfigImpContrib
         Try
             ' An explicit column list maps each value by name rather than by table order.
             strSQL.AppendLine("INSERT INTO ConfigSpedPisCofinsTrasfBco (NumCspc_csptb, CAP_csptb, TipoReceita_csptb, DataCad_csptb, UsrCad_csptb) ")
-            strSQL.AppendLine($"SELECT {novaConfiguracao}, CAP_csptb, TipoReceita_csptb , CONVERT(DATE, '{DateTime.Now.ToString("dd.MM.yyyy", Globalization.CultureInfo.InvariantCulture)}', 104), '{Replace(usuarioLogado, "'", "''")}'")
+            strSQL.AppendLine($"SELECT {novaConfiguracao}, CAP_csptb, TipoReceita_csptb , {DataAtualSql()}, '{Replace(usuarioLogado, "'", "''")}'")
             strSQL.AppendLine("FROM ConfigSpedPisCofinsTrasfBco ")
             strSQL.AppendLine($"WHERE NumCspc_csptb = {configuracao} ")
 
@@ -325,6 +325,15 @@ Public Class GerConfigImpContrib
         End Try
 
     End Sub
+
+    ''' <summary>
+    ''' Today's date as a SQL DATE expression for the DataCad columns. The text is written as
+    ''' dd.MM.yyyy, the layout style 104 reads, whatever the thread culture, and DATE drops the
+    ''' time of day.
+    ''' </summary>
+    Private Shared Function DataAtualSql() As String
+        Return $"CONVERT(DATE, '{DateTime.Now.ToString("dd.MM.yyyy", Globalization.CultureInfo.InvariantCulture)}', 104)"
+    End Function
 
 #Region "IDisposable Support"
 
