@@ -32,10 +32,6 @@ Partial Public Class GerNotaFiscal
 
             If TipoNota = TipoNotaFiscais.Saida OrElse TipoNota = TipoNotaFiscais.EntradaESaida Then
 
-                ' The model is looked up before the query is built because it decides, further
-                ' down, whether items are sorted.
-                Dim tipoModeloNotaFiscal As TiposModelosNotasFiscais = BuscaTipoNotaFiscalSaidaExistente(Empresa_nf, Num_nf)
-
                 ' Marks the source of each row: 1 for outgoing here, 0 for incoming in the other
                 ' branch. NotaDeSaidaOuEntrada carries the same marker.
                 notasFiscais.Query.AddResultExpression("1", "EntradaSaida")
@@ -463,7 +459,9 @@ Partial Public Class GerNotaFiscal
                     notasFiscais.Where.Num_nf.Value = Num_nf
 
                     ' Item rows are sorted by item number, except for the MunicipalBrasilia model,
-                    ' which skips this sort.
+                    ' which skips this sort. The model is looked up only here, the one place it is
+                    ' used.
+                    Dim tipoModeloNotaFiscal As TiposModelosNotasFiscais = BuscaTipoNotaFiscalSaidaExistente(Empresa_nf, Num_nf)
                     If Not tipoModeloNotaFiscal = TiposModelosNotasFiscais.MunicipalBrasilia Then
                         notasFiscais.Query.AddOrderBy("Num_infp", WhereParameter.Dir.ASC)
                     End If
