@@ -448,7 +448,7 @@ Partial Public Class GerNotaFiscal
 
                 '############################################# Tabela telefones das pessoas #######################################################################'
                 Dim SQL_PesTel As New StringBuilder
-                SQL_PesTel.Append("SELECT ddd_tel, fone_tel, pes_tel FROM (SELECT ddd_tel, fone_tel, pes_tel, ROW_NUMBER() OVER (PARTITION BY pes_tel ORDER BY pes_tel) AS Ordem_tel FROM PesTel) AS Tel WHERE Ordem_tel = 1")
+                SQL_PesTel.Append(SQL_PESTEL_UM_TELEFONE_POR_PESSOA)
                 notasFiscais.Joins.Add(SQL_PesTel.ToString(), "PesTel", DAL.JoinParameter.enumJoinType.RightJoin, True)
                 notasFiscais.Joins("PesTel").AddJoinCondition(notasFiscais.Joins("Pessoas"), _Pessoas.Parameters.Cod_pes, DAL.WhereParameter.Operand.Equal).JoinColumn = "Pes_tel"
 
@@ -892,7 +892,7 @@ Partial Public Class GerNotaFiscal
 
                 '############################################# Tabela telefones das pessoas #######################################################################'
                 Dim SQL_PesTel As New StringBuilder
-                SQL_PesTel.Append("SELECT ddd_tel, fone_tel, pes_tel FROM (SELECT ddd_tel, fone_tel, pes_tel, ROW_NUMBER() OVER (PARTITION BY pes_tel ORDER BY pes_tel) AS Ordem_tel FROM PesTel) AS Tel WHERE Ordem_tel = 1")
+                SQL_PesTel.Append(SQL_PESTEL_UM_TELEFONE_POR_PESSOA)
                 notasFiscaisEntrada.Joins.Add(SQL_PesTel.ToString(), "PesTel", DAL.JoinParameter.enumJoinType.RightJoin, True)
                 notasFiscaisEntrada.Joins("PesTel").AddJoinCondition(notasFiscaisEntrada.Joins("Pessoas"), _Pessoas.Parameters.Cod_pes, DAL.WhereParameter.Operand.Equal).JoinColumn = "Pes_tel"
 

@@ -271,7 +271,7 @@ Partial Public Class GerNotaFiscal
             End If
 
             Dim sqlPesTel As New StringBuilder
-            sqlPesTel.Append("SELECT ddd_tel, fone_tel, pes_tel FROM (SELECT ddd_tel, fone_tel, pes_tel, ROW_NUMBER() OVER (PARTITION BY pes_tel ORDER BY pes_tel) AS Ordem_tel FROM PesTel) AS Tel WHERE Ordem_tel = 1")
+            sqlPesTel.Append(SQL_PESTEL_UM_TELEFONE_POR_PESSOA)
             colNotasFiscais.Joins.Add(sqlPesTel.ToString(), "PesTel", JoinParameter.enumJoinType.INNER, True)
             colNotasFiscais.Joins.Item("PesTel").AddJoinCondition(colNotasFiscais.Joins(_Pessoas.TableName), _Pessoas.Parameters.Cod_pes, WhereParameter.Operand.Equal).JoinColumn = "Pes_tel"
 

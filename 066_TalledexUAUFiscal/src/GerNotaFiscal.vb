@@ -17,6 +17,12 @@ Partial Public Class GerNotaFiscal
     ''' </summary>
     Private DicSituacaoNFeDesc As Dictionary(Of SituacaoNFe, String)
     Private DicSituacaoNFeCod As Dictionary(Of String, SituacaoNFe)
+
+    ''' <summary>
+    ''' Derived table joined as PesTel in the invoice queries: one phone row per person, so the
+    ''' join does not repeat the invoice rows for each phone. Which phone is taken is not fixed.
+    ''' </summary>
+    Private Const SQL_PESTEL_UM_TELEFONE_POR_PESSOA As String = "SELECT ddd_tel, fone_tel, pes_tel FROM (SELECT ddd_tel, fone_tel, pes_tel, ROW_NUMBER() OVER (PARTITION BY pes_tel ORDER BY pes_tel) AS Ordem_tel FROM PesTel) AS Tel WHERE Ordem_tel = 1"
 #Region "Propriedades"
 #End Region
 #Region "Métodos"
