@@ -94,7 +94,6 @@ Partial Public Class GerNotaFiscal
                                                            ByVal chave As String,
                                                            ByVal executar As Boolean) As String
         Dim repoVinculoNotaVendaParcela As New VinculoNotaVendaParcela
-        Dim repoVinculoNotaVendaParcelaExec As New VinculoNotaVendaParcela
         Dim stringSQL As New StringBuilder
 
         Try
