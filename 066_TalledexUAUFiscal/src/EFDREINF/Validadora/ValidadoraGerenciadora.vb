@@ -468,15 +468,10 @@ Namespace EFDREINF.Validadora
                     dados.CodigoEvento = EnEventoREINF.R2098.ToString
                     evtRetificacao2000 = mon.ConsultaUltimoEventoCadastrado(dados, 1)
                     dados.CodigoEvento = EnEventoREINF.R2099.ToString
-                    If Not evtRetificacao2000.DefaultView.BOF Then
-                        'verificando se R2099 é de fechamento ou retificação, caso seja de fechamento e apos retificação não podemos enviar um evento posterior.
-                        If mon.ConsultaUltimoEventoCadastrado(dados, 3).DefaultView.Fields("DataCadastro_evtr").Value > _
-                            evtRetificacao2000.DefaultView.Fields("DataCadastro_evtr").Value Then
-                            eventoValido = False
-                            NotificacaoEFDReinf.onExecutarAlerta("Não será possível realizar o fechamento, já existe um evento de fechamento R-2099 para o período especificado.")
-                        End If
-
-                    Else
+                    'verificando se R2099 é de fechamento ou retificação, caso seja de fechamento e apos retificação não podemos enviar um evento posterior.
+                    If evtRetificacao2000.DefaultView.BOF OrElse _
+                        mon.ConsultaUltimoEventoCadastrado(dados, 3).DefaultView.Fields("DataCadastro_evtr").Value > _
+                        evtRetificacao2000.DefaultView.Fields("DataCadastro_evtr").Value Then
                         eventoValido = False
                         NotificacaoEFDReinf.onExecutarAlerta("Não será possível realizar o fechamento, já existe um evento de fechamento R-2099 para o período especificado.")
                     End If
