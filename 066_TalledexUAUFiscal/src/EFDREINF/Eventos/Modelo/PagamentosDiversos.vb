@@ -595,7 +595,7 @@ Namespace EFDREINF.Eventos.Modelo
 
                     .DefineMetodoConsulta(strSessao, strTag, Me, "ConsultarDetalhamentoDespProcJudicialPF")
 
-                    TagIdentificacaoAdvogadoPFProcJud()
+                    TagIdentificacaoAdvogadoPF("ReinfEvtPgtosDivsIdeBenefInfoPgtoIdeEstabPgtoResidBRPgtoPFInfoProcJudDespProcJudIdeAdvogado")
                 End With
 
             Catch
@@ -651,11 +651,11 @@ Namespace EFDREINF.Eventos.Modelo
 
                     .DefineMetodoConsulta(strSessao, strTag, Me, "ConsultarDetalhamentoDespProcJudicialRRA")
 
-                    ' TagIdentificacaoAdvogadoPF registers the RRA path; the PF judicial-process
-                    ' path is registered by TagIdentificacaoAdvogadoPFProcJud. Both bind the
-                    ' same ConsultarIdentificacaoAdvogadoPF query, so any change there shows
-                    ' up under both.
-                    TagIdentificacaoAdvogadoPF()
+                    ' TagIdentificacaoAdvogadoPF is also called from
+                    ' TagDetalhamentoDespProcJudicialPF, with the PF judicial-process path. Both
+                    ' bind the same ConsultarIdentificacaoAdvogadoPF query, so any change there
+                    ' shows up under both.
+                    TagIdentificacaoAdvogadoPF("ReinfEvtPgtosDivsIdeBenefInfoPgtoIdeEstabPgtoResidBRPgtoPFInfoRRADespProcJudIdeAdvogado")
 
                 End With
 
@@ -664,33 +664,13 @@ Namespace EFDREINF.Eventos.Modelo
             End Try
         End Sub
 
-        Private Sub TagIdentificacaoAdvogadoPF()
+        ''' <summary>
+        ''' Registers ideAdvogado under strTag, the class path of the PF group that holds it (RRA
+        ''' or judicial process).
+        ''' </summary>
+        Private Sub TagIdentificacaoAdvogadoPF(ByVal strTag As String)
             Try
                 Dim strSessao As String = "ideAdvogado"
-                Dim strTag As String = "ReinfEvtPgtosDivsIdeBenefInfoPgtoIdeEstabPgtoResidBRPgtoPFInfoRRADespProcJudIdeAdvogado"
-
-                With Dicionario
-                    If Not .TagConcluida(strSessao, strTag) Then
-                        .AdicionaDicionario(strSessao, strTag, "tpInscAdvogado", "tpInscAdvogado", EnumDicionario.EnTipoColuna.SByte)
-                        .AdicionaDicionario(strSessao, strTag, "nrInscAdvogado", "nrInscAdvogado", EnumDicionario.EnTipoColuna.Texto)
-                        .AdicionaDicionario(strSessao, strTag, "vlrAdvogado", "vlrAdvogado", EnumDicionario.EnTipoColuna.Decimo)
-
-                        .TagConcluida(strSessao, strTag) = True
-                    End If
-
-                    .DefineMetodoConsulta(strSessao, strTag, Me, "ConsultarIdentificacaoAdvogadoPF")
-
-                End With
-
-            Catch
-                Throw
-            End Try
-        End Sub
-
-        Private Sub TagIdentificacaoAdvogadoPFProcJud()
-            Try
-                Dim strSessao As String = "ideAdvogado"
-                Dim strTag As String = "ReinfEvtPgtosDivsIdeBenefInfoPgtoIdeEstabPgtoResidBRPgtoPFInfoProcJudDespProcJudIdeAdvogado"
 
                 With Dicionario
                     If Not .TagConcluida(strSessao, strTag) Then
