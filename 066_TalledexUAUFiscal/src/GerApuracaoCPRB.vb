@@ -1631,7 +1631,7 @@ Public Class GerApuracaoCPRB
                     If Dbl(rsDadosDetail.Fields("NumEvento_evapd").Value) > 0 Then
                         infoApuracaoCPRBDetalhe.Num_ApCprbD = CInt(Dbl(rsDadosDetail.Fields("Num_ApCprbD").Value))
                     Else
-                        infoApuracaoCPRBDetalhe.Num_ApCprbD = Math.Max(GetProximoNumero(nomeTabDetalheApuracaoCPRB, "Num_ApCprbD"), GetProximoNumero("ApuracaoCPRBDetalhe", "Num_ApCprbD"))
+                        infoApuracaoCPRBDetalhe.Num_ApCprbD = GetProximoNumeroDetalhe(nomeTabDetalheApuracaoCPRB)
                     End If
                     ' Every detail, including those of group companies, points to the header
                     ' staged last.
@@ -1893,7 +1893,7 @@ Public Class GerApuracaoCPRB
             Do While Not rsAp.EOF
                 infoApuracaoCPRBDetalhe = New ApuracaoCPRBDetalheInfo
 
-                infoApuracaoCPRBDetalhe.Num_ApCprbD = Math.Max(GetProximoNumero(nomeTabDetalheApuracaoCPRB, "Num_ApCprbD"), GetProximoNumero("ApuracaoCPRBDetalhe", "Num_ApCprbD"))
+                infoApuracaoCPRBDetalhe.Num_ApCprbD = GetProximoNumeroDetalhe(nomeTabDetalheApuracaoCPRB)
                 infoApuracaoCPRBDetalhe.CodEmp_ApCprbD = rsAp.Fields("CodEmp_ApCprbD").Value
                 infoApuracaoCPRBDetalhe.NumInscEstab_ApCprbD = rsAp.Fields("NumInscEstab_ApCprbD").Value
                 infoApuracaoCPRBDetalhe.TipoInscEstab_ApCprbD = rsAp.Fields("TipoInscEstab_ApCprbD").Value
@@ -1921,6 +1921,14 @@ Public Class GerApuracaoCPRB
             Throw
         End Try
     End Sub
+
+    ''' <summary>
+    ''' Next detail number for the staging table: above every Num_ApCprbD both there and in the
+    ''' saved ApuracaoCPRBDetalhe, so a new staged detail never reuses a saved number.
+    ''' </summary>
+    Private Function GetProximoNumeroDetalhe(ByVal nomeTabDetalheApuracaoCPRB As String) As Integer
+        Return Math.Max(GetProximoNumero(nomeTabDetalheApuracaoCPRB, "Num_ApCprbD"), GetProximoNumero("ApuracaoCPRBDetalhe", "Num_ApCprbD"))
+    End Function
 
     ''' <summary>
     ''' Returns 1 for an empty table. The alias equals the field name so the value can be read back
