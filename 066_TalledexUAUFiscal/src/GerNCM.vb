@@ -170,7 +170,7 @@ Public Class GerNCM
             ' Sucesso True means a row references the NCM. Mensagem names the table group for the
             ' delete message.
             If InfoInsumosGeral.RowCount > 0 Then
-                resExecucao.Mensagem = "Insumos gerais" & vbNewLine
+                resExecucao.Mensagem = "Insumos gerais"
                 resExecucao.Sucesso = True
             End If
 
@@ -194,7 +194,7 @@ Public Class GerNCM
             InfoComposicao.Query.Load()
 
             If InfoComposicao.RowCount > 0 Then
-                resExecucao.Mensagem = "Composições gerais" & vbNewLine
+                resExecucao.Mensagem = "Composições gerais"
                 resExecucao.Sucesso = True
             End If
 
@@ -218,7 +218,7 @@ Public Class GerNCM
             InfoProdutosGerais.Query.Load()
 
             If InfoProdutosGerais.RowCount > 0 Then
-                resExecucao.Mensagem = "Produtos gerais" & vbNewLine
+                resExecucao.Mensagem = "Produtos gerais"
                 resExecucao.Sucesso = True
             End If
 
@@ -242,7 +242,7 @@ Public Class GerNCM
             InfoItensNFS.Query.Load()
 
             If InfoItensNFS.RowCount > 0 Then
-                resExecucao.Mensagem = "Item de NF de saída" & vbNewLine
+                resExecucao.Mensagem = "Item de NF de saída"
                 resExecucao.Sucesso = True
             End If
 
@@ -266,7 +266,7 @@ Public Class GerNCM
             InfoItensNFE.Query.Load()
 
             If InfoItensNFE.RowCount > 0 Then
-                resExecucao.Mensagem = "Item de NF de entrada" & vbNewLine
+                resExecucao.Mensagem = "Item de NF de entrada"
                 resExecucao.Sucesso = True
             End If
 
@@ -290,7 +290,7 @@ Public Class GerNCM
             InfoBeneficio.Query.Load()
 
             If InfoBeneficio.RowCount > 0 Then
-                resExecucao.Mensagem = "Benefício NCM" & vbNewLine
+                resExecucao.Mensagem = "Benefício NCM"
                 resExecucao.Sucesso = True
             End If
 
@@ -348,7 +348,7 @@ Public Class GerNCM
             InfoReceitaBruta.Query.Load()
 
             If InfoReceitaBruta.RowCount > 0 Then
-                resExecucao.Mensagem = "Atividade receita bruta" & vbNewLine
+                resExecucao.Mensagem = "Atividade receita bruta"
                 resExecucao.Sucesso = True
             End If
 
@@ -368,13 +368,15 @@ Public Class GerNCM
     Private Function VerificarExistenciaDeRegistrosRelacionadosAoNCM(ByVal codNCM As String) As Comp.ResultadoExecucao
         Dim resExecucao As New Comp.ResultadoExecucao
         Try
-            Dim strPendencia As String = VerificarExistenciaInsumosGeralPorNCM(codNCM).Mensagem & _
-                                         VerificarExistenciaComposicaoPorNCM(codNCM).Mensagem & _
-                                         VerificarExistenciaProdutosGeraisPorNCM(codNCM).Mensagem & _
-                                         VerificarExistenciaItensNotaFiscalEntradaPorNCM(codNCM).Mensagem & _
-                                         VerificarExistenciaItensNotaFiscalSaidaPorNCM(codNCM).Mensagem & _
-                                         VerificarExistenciaBeneficioPorNCM(codNCM).Mensagem & _
-                                         VerificarExistenciaAtividadeReceitaBrutaPorNCM(codNCM).Mensagem
+            ' The names found are joined one per line. Each lookup's Mensagem is trimmed when read,
+            ' so the line breaks are put in here.
+            Dim strPendencia As String = String.Join(vbNewLine, New String() {VerificarExistenciaInsumosGeralPorNCM(codNCM).Mensagem,
+                                         VerificarExistenciaComposicaoPorNCM(codNCM).Mensagem,
+                                         VerificarExistenciaProdutosGeraisPorNCM(codNCM).Mensagem,
+                                         VerificarExistenciaItensNotaFiscalEntradaPorNCM(codNCM).Mensagem,
+                                         VerificarExistenciaItensNotaFiscalSaidaPorNCM(codNCM).Mensagem,
+                                         VerificarExistenciaBeneficioPorNCM(codNCM).Mensagem,
+                                         VerificarExistenciaAtividadeReceitaBrutaPorNCM(codNCM).Mensagem}.Where(Function(m) m <> "").ToArray())
             ' Each lookup returns an empty Mensagem when it finds no row. So the joined text is
             ' blank only when none of the seven tables references the code. All seven queries
             ' always run.
