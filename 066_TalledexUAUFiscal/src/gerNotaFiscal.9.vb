@@ -110,7 +110,7 @@ Partial Public Class GerNotaFiscal
 
                     boNotaFiscal.Query.AddResultExpression("COALESCE(Nacao.Codigo_Nacao, NacaoPessoas.Codigo_Nacao)", "CodNacao")
                     boNotaFiscal.Query.AddResultExpression("COALESCE(Nacao.Descr_Nacao, NacaoPessoas.Descr_Nacao)", "DescrNacao")
-                    boNotaFiscal.Query.AddResultExpression("COALESCE(Dtcad_pes, NacaoPessoas.Descr_Nacao)", "DataCadPes")
+                    boNotaFiscal.Query.AddResultExpression("Dtcad_pes", "DataCadPes")
                     boNotaFiscal.Query.AddResultExpression("COALESCE(Nome_pes, NacaoPessoas.Descr_Nacao)", "NomePessoa")
                     boNotaFiscal.Query.AddResultExpression("COALESCE(Nacao.CodBancoCentral_Nacao, NacaoPessoas.CodBancoCentral_Nacao)", "CodNacaoBancoCentral")
 
