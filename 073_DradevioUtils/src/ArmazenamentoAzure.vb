@@ -96,9 +96,9 @@ Public Class ArmazenamentoAzure
 
                 Dim blobReference As CloudBlockBlob = GetContainer(arquivoAlterado.Url).GetBlockBlobReference(arquivoAlterado.Nome)
 
-                blobReference.DeleteIfExists()
                 'As linhas abaixo são pra nao ficar zoando nos detalhes. O arquivo esta sendo aberto só para que possa ser subido para o servidorone foi salvo inicialmente
-                Using fs As FileStream = File.Open(arquivo.Diretorio + "\" + arquivo.Nome, FileMode.OpenOrCreate)
+                Using fs As FileStream = File.Open(arquivo.Diretorio + "\" + arquivo.Nome, FileMode.Open)
+                    blobReference.DeleteIfExists()
                     blobReference.UploadFromStream(fs)
                 End Using
             Next
@@ -114,9 +114,9 @@ Public Class ArmazenamentoAzure
 
             Dim blobReference As CloudBlockBlob = GetContainer(arquivoAlterado.Url).GetBlockBlobReference(arquivoAlterado.Nome)
 
-            blobReference.DeleteIfExists()
             'As linhas abaixo são pra nao ficar zoando nos detalhes. O arquivo esta sendo aberto só para que possa ser subido para o servidor One foi salvo inicialmente
-            Using fs As FileStream = File.Open(arquivo.Diretorio + "\" + arquivo.Nome, FileMode.OpenOrCreate, FileAccess.ReadWrite)
+            Using fs As FileStream = File.Open(arquivo.Diretorio + "\" + arquivo.Nome, FileMode.Open, FileAccess.ReadWrite)
+                blobReference.DeleteIfExists()
                 blobReference.UploadFromStream(fs)
             End Using
         Catch ex As Exception
@@ -160,6 +160,7 @@ Public Class ArmazenamentoAzure
 
             Dim listaAzure As List(Of IArquivo) = New List(Of IArquivo)
             For Each item As IListBlobItem In container.ListBlobs(arquivoAlterado.Nome, useFlatBlobListing:=False)
+                If Not TypeOf item Is CloudBlockBlob Then Continue For
 
                 Dim arquivoAzure As New Arquivo With {
                         .Nome = (TryCast(item, CloudBlockBlob)).Name,
@@ -253,7 +254,7 @@ Public Class ArmazenamentoAzure
                 If (arquivo.Url.Substring(arquivo.Url.Count - 1) = "/") Then
                     url_tratada = Strings.Mid(arquivo.Url, InStr(arquivo.Url, "/")) + arquivo.Nome
                 Else
-                    url_tratada = Strings.Mid(arquivo.Url, InStr(arquivo.Url, "/")) + "/" + arquivo.Nome
+                    url_tratada = arquivo.Url.Substring(lista(0).Length) + "/" + arquivo.Nome
                 End If
                 If (InStr(1, url_tratada, "/") <> 0) Then
                     url_tratada = Strings.Mid(url_tratada, InStr(url_tratada, "/")).Remove(0, 1)
