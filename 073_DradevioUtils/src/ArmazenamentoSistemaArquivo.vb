@@ -186,7 +186,7 @@ Public Class ArmazenamentoSistemaArquivo
     ''' </summary>
     Public Function ObterArquivo(ByVal listaArquivo As System.Collections.Generic.List(Of IArquivo)) As System.Collections.Generic.List(Of IArquivo) Implements IArmazenamento.ObterArquivo
         Try
-            Dim webClient As New WebClient
+            Using webClient As New WebClient
             Dim retorno As New List(Of IArquivo)
             For Each i As IArquivo In listaArquivo
                 If Not webClient.IsBusy Then
@@ -195,6 +195,7 @@ Public Class ArmazenamentoSistemaArquivo
                 End If
             Next
             Return retorno
+            End Using
 
         Catch wx As HttpListenerException
             Throw
@@ -208,7 +209,7 @@ Public Class ArmazenamentoSistemaArquivo
     ''' </summary>
     Public Function ObterArquivo(ByVal arquivo As IArquivo) As IArquivo Implements IArmazenamento.ObterArquivo
         Try
-            Dim webClient As New WebClient
+            Using webClient As New WebClient
 
             If Not webClient.IsBusy Then
                 If File.Exists(arquivo.Url & "\" & arquivo.Nome) Then
@@ -216,6 +217,7 @@ Public Class ArmazenamentoSistemaArquivo
                 End If
             End If
             Return arquivo
+            End Using
         Catch wx As HttpListenerException
             Throw
         Catch ex As Exception
@@ -401,10 +403,10 @@ Public Class ArmazenamentoSistemaArquivo
     ''' <returns>True-Sim; False-Não</returns>
     ''' <remarks>O valor deve conter uma letra maiúscula seguido de dois pontos. Exemplo: C:</remarks>
     Public Function IsDrive(valor As String) As Boolean
-        ' Exact, case-sensitive comparison with each name GetLogicalDrives returns, such as "C:\".
+        ' Case-sensitive comparison with each name GetLogicalDrives returns, such as "C:\", with or without the trailing separator.
         Dim listaDrive = System.IO.Directory.GetLogicalDrives()
         For Each drive In listaDrive
-            If drive.Equals(valor) Then Return True
+            If drive.Equals(valor) OrElse drive.Equals(valor & Path.DirectorySeparatorChar) Then Return True
         Next
         Return False
     End Function
