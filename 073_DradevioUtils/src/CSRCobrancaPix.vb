@@ -54,9 +54,9 @@ Public Class CSRCobrancaPix
 		Try
 
 
-			Dim algoritmoSignature = PkcsObjectIdentifiers.Sha512WithRsaEncryption.Id
+			Dim algoritmoSignature = If(signatureAlgorithm = CSRCobrancaPix.SignatureAlgorithm.SHA1, PkcsObjectIdentifiers.Sha1WithRsaEncryption.Id, If(signatureAlgorithm = CSRCobrancaPix.SignatureAlgorithm.SHA256, PkcsObjectIdentifiers.Sha256WithRsaEncryption.Id, PkcsObjectIdentifiers.Sha512WithRsaEncryption.Id))
 
-			Dim list As System.Collections.IDictionary = New System.Collections.Hashtable()
+			Dim list As System.Collections.IDictionary = New System.Collections.Specialized.OrderedDictionary()
 			list.Add(X509Name.CN, commonName)
 			list.Add(X509Name.OU, organizationalUnit)
 			list.Add(X509Name.L, locality)
@@ -280,10 +280,10 @@ Public Class CSRCobrancaPix
 		Try
 			Dim retorno As New InfoCertificado
 
-			Dim algoritmoSignature = PkcsObjectIdentifiers.Sha512WithRsaEncryption.Id
+			Dim algoritmoSignature = If(signatureAlgorithm = CSRCobrancaPix.SignatureAlgorithm.SHA1, PkcsObjectIdentifiers.Sha1WithRsaEncryption.Id, If(signatureAlgorithm = CSRCobrancaPix.SignatureAlgorithm.SHA256, PkcsObjectIdentifiers.Sha256WithRsaEncryption.Id, PkcsObjectIdentifiers.Sha512WithRsaEncryption.Id))
 
 			'' O common name só tem sentido chave atual, chave nova não precisamos do commonname, so deixamos passando commonname e gerador criado
-			Dim list As System.Collections.IDictionary = New System.Collections.Hashtable()
+			Dim list As System.Collections.IDictionary = New System.Collections.Specialized.OrderedDictionary()
 			list.Add(X509Name.CN, commonName)
 			list.Add(X509Name.OU, organizationalUnit)
 			list.Add(X509Name.L, locality)
