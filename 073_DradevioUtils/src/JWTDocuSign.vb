@@ -44,7 +44,7 @@ Public Class JWTDocuSign
 		Dim hDataAgora = Date.UtcNow
 
 		Me._DataHoraExpicao = hDataAgora.AddHours(expiraEmHoras)
-		Me._ExpiresIn = DateExtensions.ToUnixTimestamp(hDataAgora) + TOLERANCIA_EM_MILISEGUNDOS
+		Me._ExpiresIn = DateExtensions.ToUnixTimestamp(hDataAgora) + TOLERANCIA_EM_MILISEGUNDOS \ 1000
 		Me._ExpireDate = DateExtensions.ToUnixTimestamp(Me.DataHoraExpicao) + TOLERANCIA_EM_MILISEGUNDOS
 
 		Me.IdCliente = String.Empty
@@ -133,8 +133,8 @@ Public Class JWTDocuSign
 			{"sub", NomeUsuario}
 		}
 
-		dadosToken.Add("iat", Me.ExpiresIn.ToString())
-		dadosToken.Add("exp", Me.ExpireDate.ToString())
+		dadosToken.Add("iat", Me.ExpiresIn)
+		dadosToken.Add("exp", Me.ExpireDate)
 		dadosToken.Add("aud", Me.Aud)
 		dadosToken.Add("scope", Me.Scopo)
 
@@ -143,10 +143,12 @@ Public Class JWTDocuSign
 
 		'// Cria JWT
 		Dim RSAParameters = DotNetUtilities.ToRSAParameters(CType(rsaPrivateKey.Private, RsaPrivateCrtKeyParameters))
-		Dim rsa As New RSACryptoServiceProvider()
-		rsa.ImportParameters(RSAParameters)
+		Dim item As String
+		Using rsa As New RSACryptoServiceProvider()
+			rsa.ImportParameters(RSAParameters)
 
-		Dim item = Jose.JWT.Encode(dadosToken, rsa, JwsAlgorithm.RS256, header, Nothing, Nothing)
+			item = Jose.JWT.Encode(dadosToken, rsa, JwsAlgorithm.RS256, header, Nothing, Nothing)
+		End Using
 
 		Return item
 
