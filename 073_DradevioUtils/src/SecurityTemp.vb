@@ -17,7 +17,7 @@ Public Class SecurityTemp
             CryptoStream.FlushFinalBlock()
             Return Encoding.UTF8.GetString(MemoryStream.ToArray())
         Catch ex As Exception
-            Return ex.Message
+            Throw
         End Try
     End Function
 
@@ -32,7 +32,7 @@ Public Class SecurityTemp
             CryptoStream.FlushFinalBlock()
             Return Convert.ToBase64String(MemoryStream.ToArray())
         Catch ex As Exception
-            Return ex.Message
+            Throw
         End Try
     End Function
 
