@@ -212,7 +212,7 @@ Partial Public Class AnexoOld
 
         Dim objAnexoOldInfo As New AnexoOldInfo
 
-        If (Not (Me.DefaultView.EOF) Or Not Me.DefaultView.BOF) Then
+        If (Not (Me.DefaultView.EOF) And Not Me.DefaultView.BOF) Then
             If Me.IsColumnNull(objAnexoOldInfo.ColumnNames.Arq_anexoold) Then
                 Me.SetColumnNull(objAnexoOldInfo.ColumnNames.Arq_anexoold)
             Else
