@@ -206,7 +206,7 @@ Partial Public Class ApplMapaProrata
 
         Dim objApplMapaProrataInfo As New ApplMapaProrataInfo
 
-        If (Not (Me.DefaultView.EOF) Or Not Me.DefaultView.BOF) Then
+        If (Not (Me.DefaultView.EOF) AndAlso Not Me.DefaultView.BOF) Then
             objApplMapaProrataInfo.Num_appl = Me.Num_appl
             objApplMapaProrataInfo.Num_mapaprorata = Me.Num_mapaprorata
             objApplMapaProrataInfo.Num_mapaproratappr = Me.Num_mapaproratappr
