@@ -110,6 +110,7 @@ Public Partial Class AprovEstruturaInfoBuilder
 			' InvalidCastException.
 			.CodApEst = CInt(dr("CodApEst"))
 			.DescrApEst = CStr(dr("DescrApEst"))
+			.OrdenadorApEst = CStr(dr("OrdenadorApEst"))
      End With
      MyBase.ConstruirObjeto(antigo, dr)
 		Return antigo
