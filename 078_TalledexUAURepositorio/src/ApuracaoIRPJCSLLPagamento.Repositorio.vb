@@ -885,7 +885,7 @@ Public MustInherit Class _ApuracaoIRPJCSLLPagamento
             If _joinparameter.JoinConditions.ContainsKey(colParameter) Then
                 j = _joinparameter.JoinConditions(colParameter)
             Else
-                j = New JoinCondition(colParameter, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                j = New JoinCondition(colParameter, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 _joinparameter.AddJoinCondition(j)
             End If
             Return j
