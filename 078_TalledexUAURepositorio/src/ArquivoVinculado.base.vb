@@ -826,7 +826,7 @@ Public class JoinClause
 		If ( Me._joinparameter.JoinConditions.ContainsKey(fromColumn) ) Then
 			jc = Me._joinparameter.JoinConditions(fromColumn)
 		Else
-	        jc = New JoinCondition(fromColumn, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+	        jc = New JoinCondition(fromColumn, ColumnParameter, "", Operand, False, Nothing, Nothing)
 			Me._joinparameter.AddJoinCondition( jc )
 		End If
 
@@ -1416,7 +1416,7 @@ End Function
         If Index >= Me.RowCount Then
             Call Me.Rewind()
 
-            For i = 0 To Me.RowCount - 1
+            For i = 0 To Me.RowCount - 2
                 Call Me.MoveNext()
             Next
 
