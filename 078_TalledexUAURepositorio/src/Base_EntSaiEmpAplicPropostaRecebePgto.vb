@@ -750,9 +750,9 @@ Public MustInherit Class _EntSaiEmpAplicPropostaRecebePgto
 	Public Function GetInfoData() As EntSaiEmpAplicPropostaRecebePgtoInfo
 		Dim Base_EntSaiEmpAplicPropostaRecebePgtoInfo As New EntSaiEmpAplicPropostaRecebePgtoInfo
 
-		' When the rowset is empty (both BOF and EOF), nothing is copied, and the info is returned
-		' as it was just created.
-		If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+		' When there is no current row (BOF or EOF, as with an empty rowset), nothing is copied,
+		' and the info is returned as it was just created.
+		If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
 
 
 			Base_EntSaiEmpAplicPropostaRecebePgtoInfo.Empresa_es = Me.Empresa_es
@@ -1175,7 +1175,7 @@ Public Class JoinClause
 		If (_joinparameter.JoinConditions.ContainsKey(ColumnJoined)) Then
 			oJoin = _joinparameter.JoinConditions(ColumnJoined)
 		Else
-			oJoin = new JoinCondition(ColumnJoined, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+			oJoin = new JoinCondition(ColumnJoined, ColumnParameter, "", Operand, False, Nothing, Nothing)
 			_joinparameter.AddJoinCondition(oJoin)
 		End If
 			Return oJoin
