@@ -862,7 +862,7 @@ End Class
             If Me._joinparameter.JoinConditions.ContainsKey(strConcatenado) Then
                 jc = Me._joinparameter.JoinConditions(strConcatenado) 
             Else
-                jc = New JoinCondition(strConcatenado, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                jc = New JoinCondition(strConcatenado, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 Me._joinparameter.AddJoinCondition(jc)
             End If
             Return jc   
@@ -1098,13 +1098,13 @@ End Class
     End Sub
 
     ''' <summary>
-    ''' When the view is both EOF and BOF, as with no rows, no fields are read. The returned
+    ''' When the view is at EOF or BOF, as with no rows, no fields are read. The returned
     ''' Info then keeps its default values.
     ''' </summary>
     Public Function GetInfoData() As CCorrentePagamentoEletronicoInfo
         Dim objCCorrrentePagamentoEletronicoInfo As New CCorrentePagamentoEletronicoInfo()
         
-        If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+        If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
             objCCorrrentePagamentoEletronicoInfo.[Empresa_ccpe] = Me.[Empresa_ccpe]    
             objCCorrrentePagamentoEletronicoInfo.[Banco_ccpe] = Me.[Banco_ccpe]    
             objCCorrrentePagamentoEletronicoInfo.[Conta_ccpe] = Me.[Conta_ccpe]    
