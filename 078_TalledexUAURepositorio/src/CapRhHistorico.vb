@@ -1045,9 +1045,9 @@ End Sub
 ''' </summary>
 Public Function GetInfoData() As CapRhHistoricoInfo
     Dim objCapRhHistoricoInfo As New CapRhHistoricoInfo()
-    ' The fields are copied only when a current row exists. With an empty row set, where both
-    ' EOF and BOF are true, the Info comes back with default values.
-    If Not DefaultView.EOF OrElse Not DefaultView.BOF Then
+    ' The fields are copied only when a current row exists. With no current row, where EOF or
+    ' BOF is true as in an empty row set, the Info comes back with default values.
+    If Not DefaultView.EOF AndAlso Not DefaultView.BOF Then
 
         objCapRhHistoricoInfo.NumCapRH_CapRhHist = Me.NumCapRH_CapRhHist
         objCapRhHistoricoInfo.DataFolha_CapRhHist = Me.DataFolha_CapRhHist
