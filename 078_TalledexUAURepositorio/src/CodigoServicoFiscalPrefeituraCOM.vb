@@ -865,7 +865,7 @@ End If
 If Me._joinparameter.JoinConditions.ContainsKey(field) Then
 join = CType(Me._joinparameter.JoinConditions(field), JoinCondition)
 Else
-join = New JoinCondition(field, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+join = New JoinCondition(field, ColumnParameter, "", Operand, False, Nothing, Nothing)
 me._joinparameter.AddJoinCondition(join)
 End If
 
