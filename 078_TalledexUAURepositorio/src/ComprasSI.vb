@@ -571,7 +571,7 @@ Public MustInherit Class _ComprasSI
                        If Me._joinparameter.JoinConditions.ContainsKey(fromCol_Str) Then
                            jc = Me._joinparameter.JoinConditions(fromCol_Str)
                        Else
-                           jc = New JoinCondition(fromCol_Str, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                           jc = New JoinCondition(fromCol_Str, ColumnParameter, "", Operand, False, Nothing, Nothing)
                            Me._joinparameter.AddJoinCondition(jc)
                        End If										
 
