@@ -863,9 +863,9 @@ End Class
     End Sub
     Public Function GetInfoData() As ConfigGeraisInfo
         Dim objConfigGeraisInfo As New ConfigGeraisInfo
-        ' Fields are copied unless the recordset is at both BOF and EOF. In that case an info with
+        ' Fields are copied unless the recordset is at BOF or EOF. In that case an info with
         ' no fields set is returned.
-        If Not (CType(Me.DefaultView, UAUADODB.RecordsetClass).EOF) OrElse Not (CType(Me.DefaultView, UAUADODB.RecordsetClass).BOF) Then
+        If Not (CType(Me.DefaultView, UAUADODB.RecordsetClass).EOF) AndAlso Not (CType(Me.DefaultView, UAUADODB.RecordsetClass).BOF) Then
             objConfigGeraisInfo.Item_cfg = Me.Item_cfg
             objConfigGeraisInfo.Configuracao_cfg = Me.Configuracao_cfg
             If Me.IsColumnNull("Valor_cfg") Then
