@@ -14,7 +14,7 @@ Public Class ConfigIntegracoesInfo
     Protected _UsrCad_ci As String
     ''' <summary>
     ''' DataCad_ci is a plain Date, so under New() it reads Date.MinValue instead of failing.
-    ''' DataAlt_ci is nullable, and its getter throws until it is assigned.
+    ''' DataAlt_ci is nullable, and its getter reads Date.MinValue until it is assigned.
     ''' </summary>
     Protected _DataCad_ci As Date
     Protected _UsrAlt_ci As String
@@ -114,9 +114,9 @@ Public Class ConfigIntegracoesInfo
 
     Public Overridable Property DataAlt_ci() As Date
         Get
-            ' Throws InvalidOperationException while the field is Nothing. Callers cannot test
-            ' for an empty value through this property.
-            Return _DataAlt_ci.Value
+            ' Reads Date.MinValue while the field is Nothing, so callers can test for an empty
+            ' value by comparing with Date.MinValue.
+            Return _DataAlt_ci.GetValueOrDefault()
         End Get
         Set(ByVal value As Date)
             _DataAlt_ci = value
