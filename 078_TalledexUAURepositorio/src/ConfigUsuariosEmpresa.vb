@@ -729,7 +729,7 @@ Public Class JoinClause
 		If Me._joinparameter.JoinConditions.ContainsKey(ConditionColumnName) Then
 			aux = Me._joinparameter.JoinConditions(ConditionColumnName)
 		Else
-			aux = new JoinCondition(ConditionColumnName, ColumnParameter, "", WhereParameter.Operand.Equal, false, nothing, nothing)
+			aux = new JoinCondition(ConditionColumnName, ColumnParameter, "", Operand, false, nothing, nothing)
 			Me._joinparameter.AddJoinCondition(aux)				
 		End If
 		Return aux
@@ -1036,9 +1036,9 @@ End Sub
 Public Function GetInfoData() As ConfigUsuariosEmpresaInfo
 	Dim objConfigUsuariosEmpresaInfo = New ConfigUsuariosEmpresaInfo()
 
-	' An empty Info object is returned only when both EOF and BOF are true, which is an empty
-	' set.
-	If (Me.DefaultView.EOF = False) OrElse (Me.DefaultView.BOF = False) Then
+	' An empty Info object is returned when EOF or BOF is true, which means there is no
+	' current record.
+	If (Me.DefaultView.EOF = False) AndAlso (Me.DefaultView.BOF = False) Then
 			objConfigUsuariosEmpresaInfo.CodEmp_cfg = Me.CodEmp_cfg
 			objConfigUsuariosEmpresaInfo.Usuario_cfg = Me.Usuario_cfg
 			objConfigUsuariosEmpresaInfo.Configuracao_cfg = Me.Configuracao_cfg
