@@ -1365,7 +1365,7 @@ Public MustInherit Class _ControleNormas
 					Return Me._joinparameter.JoinConditions(column)
 				End If
 				
-				dim resultado as New JoinCondition(column, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, nothing)
+				dim resultado as New JoinCondition(column, ColumnParameter, "", [Operand], False, Nothing, nothing)
 				
 				Me._joinparameter.AddJoinCondition(resultado)	
 				
@@ -1908,9 +1908,9 @@ Public MustInherit Class _ControleNormas
 	Public Function GetInfoData() As ControleNormasInfo
 		Dim objControleNormasInfo As New ControleNormasInfo()
 			
-		' The info object stays empty only when the cursor is at both BOF and EOF, which happens
-		' for an empty result. With at least one row, the current row's values are copied.
-		If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then	
+		' The info object stays empty when the cursor is at BOF or EOF, where there is no current
+		' row, as for an empty result. When a row is current, its values are copied.
+		If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then	
 
 		' The key is copied without a null check. The other columns are copied only when not null,
 		' so a null column leaves the info property unset.
