@@ -93,7 +93,7 @@ Partial Public MustInherit Class _DadosProcParamIntegracao
             If _joinparameter.JoinConditions.ContainsKey(fromColumn) Then
                 jc = _joinparameter.JoinConditions(fromColumn)
             Else
-                jc = New JoinCondition(fromColumn, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                jc = New JoinCondition(fromColumn, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 _joinparameter.AddJoinCondition(jc)
             End If
 
