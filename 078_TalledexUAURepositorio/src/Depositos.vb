@@ -1502,7 +1502,7 @@ Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal Colum
 	If _joinparameter.JoinConditions.ContainsKey(ColunmName) Then
 		jc = _joinparameter.JoinConditions(ColunmName)
 	Else
-		jc = New JoinCondition(ColunmName, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+		jc = New JoinCondition(ColunmName, ColumnParameter, "", Operand, False, Nothing, Nothing)
 		_joinparameter.AddJoinCondition(jc)
 	End If
 
