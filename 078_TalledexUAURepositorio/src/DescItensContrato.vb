@@ -861,9 +861,9 @@ Public Overridable	Property s_FornProcPrincipal_DescI() As String
 	Public Function GetInfoData() As DescItensContratoInfo
 	
 		Dim objDescItensContratoInfo As New DescItensContratoInfo()
-		' The copy is skipped only when EOF and BOF are both true, which means the recordset
-		' is empty. In that case a new info object with its initial values is returned.
-		If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+		' The copy is skipped when EOF or BOF is true, which means there is no current row.
+		' In that case a new info object with its initial values is returned.
+		If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
 			objDescItensContratoInfo.Empresa_descI = Empresa_descI
 			objDescItensContratoInfo.Contrato_descI = Contrato_descI
 			objDescItensContratoInfo.Item_descI = Item_descI
@@ -1873,7 +1873,7 @@ End Class
 		If _joinparameter.JoinConditions.ContainsKey(F_ParameterName) Then
 			newJoinCondition = _joinparameter.JoinConditions.Item(F_ParameterName)
 		Else
-			newJoinCondition = new JoinCondition(F_ParameterName, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+			newJoinCondition = new JoinCondition(F_ParameterName, ColumnParameter, "", Operand, False, Nothing, Nothing)
 			_joinparameter.AddJoinCondition(newJoinCondition)
 		End If
 
