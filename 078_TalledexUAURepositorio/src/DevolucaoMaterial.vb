@@ -1375,7 +1375,7 @@ Public Class ColumnNames
             If Me._joinparameter.JoinConditions.ContainsKey(ColumnParameterName) Then
                 JCondition = Me._joinparameter.JoinConditions(ColumnParameterName)
             Else
-                JCondition = New JoinCondition(ColumnParameterName, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                JCondition = New JoinCondition(ColumnParameterName, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 Me._joinparameter.AddJoinCondition(JCondition)
             End If
 
@@ -1910,9 +1910,9 @@ Public Class ColumnNames
 
         Dim objDevolucaoMaterialInfo As New DevolucaoMaterialInfo
 
-        ' For an empty recordset, where BOF and EOF are both true, a fresh info object is returned
-        ' with nothing copied.
-        If Not (DefaultView.EOF) OrElse Not (DefaultView.BOF) Then
+        ' With no current row, where BOF or EOF is true as in an empty recordset, a fresh info
+        ' object is returned with nothing copied.
+        If Not (DefaultView.EOF) AndAlso Not (DefaultView.BOF) Then
 
             objDevolucaoMaterialInfo.Num_devm = Me.Num_devm
 
