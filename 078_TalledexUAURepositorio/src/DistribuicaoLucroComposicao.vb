@@ -692,9 +692,9 @@ Public Function GetInfoData() As DistribuicaoLucroComposicaoInfo
 
 Dim info As New DistribuicaoLucroComposicaoInfo()
 
-' Fields are copied unless the view is at both EOF and BOF, which happens on an empty set.
-' In that case an info with nothing assigned is returned.
-If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+' Fields are copied only when the view is on a row, with neither EOF nor BOF set.
+' Otherwise, as on an empty set, an info with nothing assigned is returned.
+If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
 
 		info.Id_dlc = Id_dlc
 
@@ -1452,7 +1452,7 @@ Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, ByVal Colum
           If Me._joinparameter.JoinConditions.ContainsKey(ColumnName) Then
               condition = Me._joinparameter.JoinConditions(ColumnName)
           Else
-              condition = New JoinCondition(ColumnName, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+              condition = New JoinCondition(ColumnName, ColumnParameter, "", Operand, False, Nothing, Nothing)
               Me._joinparameter.AddJoinCondition(condition)
           End If
 
