@@ -160,14 +160,14 @@ Public Class EventoConfirmado
                 'Define data de início caso tenha usado no filtro.
                 If Not IsNothing(inicioValidade) Then
                     .DataInicio_evtc.Value = inicioValidade
-                    parametros.Add(Me.Where.AtInat_evtc)
+                    parametros.Add(Me.Where.DataInicio_evtc)
                 End If
 
                 'Ignora exclusao caso tenha usado no filtro.
                 If ignorarExclusao Then
                     .AcaoEvento_evtc.Operator = WhereParameter.Operand.NotEqual
                     .AcaoEvento_evtc.Value = ACAO_EXCLUSAO
-                    parametros.Add(Me.Where.AtInat_evtc)
+                    parametros.Add(Me.Where.AcaoEvento_evtc)
                 End If
 
             End With
@@ -241,8 +241,8 @@ Public Class EventoConfirmado
                 ' The filter is appended after the last WHERE, so with the UNION ALL it
                 ' narrows only the second SELECT; without it, it narrows the first.
                 If New String() {TipoEvento.EnumeradorEventosEsocial.S1010.Codigo, TipoEvento.EnumeradorEventosEsocial.S2206.Codigo, TipoEvento.EnumeradorEventosEsocial.S2205.Codigo, TipoEvento.EnumeradorEventosEsocial.S2306.Codigo}.Contains(info.CodTipo_evtc) Then
-                    ' Format writes month, then day, then four-digit year; the database reads
-                    ' the literal under its own date settings.
+                    ' Format writes month, then day, then four-digit year, the order in which
+                    ' the connection (SET DATEFORMAT mdy) reads the literal.
                     .AppendLine(String.Format("   AND DataInicio_evtc = '{0}'", Format(info.DataInicio_evtc, "MM/dd/yyyy")))
                 End If
             End With
