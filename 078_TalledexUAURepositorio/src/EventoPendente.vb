@@ -81,7 +81,7 @@ Public Class EventoPendente
             Dim evento As EventoPendente = New EventoPendente
             evento.Where.CodEmp_evtp.Value = codigoEmpresa
             evento.Where.DtCadastro_evtp.Value = dataCadastro
-            evento.LoadEventoPendente(New List(Of DAL.WhereParameter) From {Me.Where.CodEmp_evtp, Me.Where.DtCadastro_evtp})
+            evento.LoadEventoPendente(New List(Of DAL.WhereParameter) From {evento.Where.CodEmp_evtp, evento.Where.DtCadastro_evtp})
             Return evento
         Catch ex As Exception
             Throw ex
