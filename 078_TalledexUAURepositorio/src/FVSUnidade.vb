@@ -3,7 +3,7 @@ Imports Talledex.UAU.DAL
 ''' <summary>
 ''' Concrete entity type. All table logic is inherited from _FVSUnidade.
 ''' </summary>
-Public Class FVSUnidade
+Partial Public Class FVSUnidade
    Inherits _FVSUnidade
 
 End Class
