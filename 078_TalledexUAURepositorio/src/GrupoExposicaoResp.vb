@@ -344,11 +344,11 @@ Public MustInherit Class _GrupoExposicaoResp
 		
 		Dim iIndex As Integer
 		
-		' An Index of RowCount or more makes RowCount moves from the first row, one more than
-		' reaching the last row needs. With 3 rows and Index 5, it makes three MoveNext calls.
+		' An Index of RowCount or more makes RowCount - 1 moves from the first row, which
+		' reaches the last row. With 3 rows and Index 5, it makes two MoveNext calls.
 		If Index >= Me.RowCount Then
 			Me.Rewind()
-			For iIndex = 0 To Me.RowCount - 1
+			For iIndex = 0 To Me.RowCount - 2
 				Me.MoveNext()		
 			Next
 		ElseIf Index <= 0 Then
@@ -512,9 +512,9 @@ Public MustInherit Class _GrupoExposicaoResp
 
     Public Function GetInfoData() As GrupoExposicaoRespInfo
         Dim objGrupoExposicaoRespInfo As GrupoExposicaoRespInfo = New GrupoExposicaoRespInfo()
-        ' Defaults are returned only when the view is both EOF and BOF, which is the empty case.
+        ' Defaults are returned when the view is at EOF or BOF, which includes the empty case.
         ' Otherwise the current row's values are copied.
-        If (Not Me.DefaultView.EOF()) OrElse (Not Me.DefaultView.BOF()) Then
+        If (Not Me.DefaultView.EOF()) AndAlso (Not Me.DefaultView.BOF()) Then
             objGrupoExposicaoRespInfo.NumGExp_gExpResp = Me.NumGExp_gExpResp
             objGrupoExposicaoRespInfo.CodPes_gExpResp = Me.CodPes_gExpResp
             objGrupoExposicaoRespInfo.UsrAlt_gExpResp = Me.UsrAlt_gExpResp
