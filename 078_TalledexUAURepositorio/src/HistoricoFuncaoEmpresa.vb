@@ -285,8 +285,8 @@ Public Class HistoricoFuncaoEmpresa
                 .AppendLine("WHERE Acao_HFunEmp <> 3")
                 .AppendLine("AND CodEmp_HFunEmp = " & codigoEmpresa)
                 .AppendLine("AND NumFunc_HFunEmp = " & numeroFuncao)
-                .AppendLine(String.Format("AND (DataInicio_HFunEmp >= '{0}'", Format(dataInicio, "MM/dd/yyyy")))
-                .AppendLine(String.Format("AND DataTermino_HFunEmp <= '{0}'", Format(dataInicio, "MM/dd/yyyy")) & ")")
+                .AppendLine(String.Format("AND (DataInicio_HFunEmp <= '{0}'", Format(dataInicio, "MM/dd/yyyy")))
+                .AppendLine(String.Format("AND DataTermino_HFunEmp >= '{0}'", Format(dataInicio, "MM/dd/yyyy")) & ")")
                 .AppendLine("ORDER BY Num_HFunEmp DESC")
 
             End With
