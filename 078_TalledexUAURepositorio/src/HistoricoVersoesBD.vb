@@ -43,14 +43,21 @@ Public Class HistoricoVersoesBD
             strbuilderSql.AppendFormat(") AS [Parcial] ")
             ' Joining on the first number returns the columns of the pair's earliest row.
             strbuilderSql.AppendFormat("    ON  [Parcial].[PrimeiroNumero] = [{0}].[{1}] ", sqlTable, Columns.Num_hvbd)
-            ' Keeps only the pair that holds the table's newest row. Example: rows 1–2 for
+            ' Keeps only the pair that holds the table's newest row (of the given UAU version,
+            ' when one is passed). Example: rows 1–2 for
             ' pair A and rows 3–5 for pair B give row 3's columns, with the highest status
             ' among rows 3 to 5.
-            strbuilderSql.AppendFormat("WHERE  ([Parcial].[UltimoNumero]) = (SELECT MAX({1}) FROM [{0}]) ", sqlTable, Columns.Num_hvbd)
+            Dim filtroVersao As String = ""
+            Dim whereAux As System.Collections.Specialized.ListDictionary = Nothing
+            If versaoUAU_hvbd <> "" Then
+                ' The version goes as a parameter, bound to the ? marker.
+                filtroVersao = String.Format("WHERE [{0}] = ? ", Columns.VersaoUAU_hvbd)
+                whereAux = New System.Collections.Specialized.ListDictionary()
+                whereAux.Add(_HistoricoVersoesBD.Parameters.VersaoUAU_hvbd, versaoUAU_hvbd)
+            End If
+            strbuilderSql.AppendFormat("WHERE  ([Parcial].[UltimoNumero]) = (SELECT MAX({1}) FROM [{0}] {2}) ", sqlTable, Columns.Num_hvbd, filtroVersao)
 
             Dim sql As String = strbuilderSql.ToString
-
-            Dim whereAux As System.Collections.Specialized.ListDictionary = Nothing
 
             Dim commandTypeEnumTable = UAUADODB.CommandTypeEnum.adCmdText
             ' The returned flag is LoadFromSql's own result, passed through unchanged.
