@@ -785,7 +785,7 @@ End Property
 		If _joinparameter.JoinConditions.ContainsKey(keyCondition) Then
 			where = _joinparameter.JoinConditions.Item(keyCondition)
 		Else
-			where = New JoinCondition(keyCondition, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+			where = New JoinCondition(keyCondition, ColumnParameter, "", Operand, False, Nothing, Nothing)
 			_joinparameter.AddJoinCondition(where)
 		End If
 
@@ -1690,9 +1690,9 @@ End Sub
 
 Public Function GetInfoData() As InfoUAUParametroInfo
 Dim obj as InfoUAUParametroInfo = New InfoUAUParametroInfo()
-	' The block is skipped only when EOF and BOF are both true, which ADO reports for an empty
-	' recordset. In that case a new InfoUAUParametroInfo with its default values is returned.
-	If Not CType(Me.DefaultView, RecordsetClass).EOF OrElse Not CType(Me.DefaultView, RecordsetClass).BOF Then
+	' The block is skipped when EOF or BOF is true, as for an empty recordset or a cursor
+	' past either end. In that case a new InfoUAUParametroInfo with its default values is returned.
+	If Not CType(Me.DefaultView, RecordsetClass).EOF AndAlso Not CType(Me.DefaultView, RecordsetClass).BOF Then
 		obj.NumCons_Ipgr = Numcgr_iconsp
 		obj.Parametro_Ipgr = Parametrocgr_iconsp
 		obj.IntExtCons_Ipgr = IntExtCgr_iconsp
