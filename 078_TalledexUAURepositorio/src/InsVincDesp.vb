@@ -1374,9 +1374,9 @@ End Sub
    Public Function GetInfoData() As InsVincDespInfo
        Dim objInsVincDespInfo As InsVincDespInfo = New InsVincDespInfo()
 
-       ' On an empty recordset both EOF and BOF are set, and the returned Info keeps its default
-       ' values.
-       If DefaultView.Eof = False OrElse DefaultView.BOF = False Then
+       ' With no current row, EOF or BOF is set, as on an empty recordset, and the returned Info
+       ' keeps its default values.
+       If DefaultView.Eof = False AndAlso DefaultView.BOF = False Then
 
            objInsVincDespInfo.Empresa_Ivd = [Empresa_Ivd]
            objInsVincDespInfo.Obra_Ivd = [Obra_Ivd]
@@ -1457,7 +1457,7 @@ Private _ItemVinc_ivd_J As JoinCondition = Nothing
            If _joinparameter.JoinConditions.ContainsKey(fromkey) Then
                condition = _joinparameter.JoinConditions(fromkey)
            Else
-               condition = New JoinCondition(fromkey, ColumnParameter, "", WhereParameter.Operand.EQUAL, False, Nothing, Nothing)
+               condition = New JoinCondition(fromkey, ColumnParameter, "", Operand, False, Nothing, Nothing)
                _joinparameter.AddJoinCondition(condition)
            End If
 
