@@ -1361,7 +1361,7 @@ End Class
 			If Me._joinparameter.JoinConditions.ContainsKey(columnName) Then
 				where = Me._joinparameter.JoinConditions(columnName)
 			Else
-				where = New Talledex.UAU.DAL.JoinCondition(columnName, ColumnParameter, "", Talledex.UAU.DAL.WhereParameter.Operand.Equal, False, Nothing, Nothing)
+				where = New Talledex.UAU.DAL.JoinCondition(columnName, ColumnParameter, "", Operand, False, Nothing, Nothing)
 				Me._joinparameter.AddJoinCondition(where)
 			End If
 
