@@ -1180,7 +1180,7 @@ Public MustInherit Class _ItensRequisicaoEstoqueMob
             If _joinparameter.JoinConditions.ContainsKey(left) Then
                 jc = _joinparameter.JoinConditions(left)
             Else
-                jc = New JoinCondition(left, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                jc = New JoinCondition(left, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 _joinparameter.AddJoinCondition(jc)
             End If
             
@@ -1643,9 +1643,9 @@ End Sub
 Public Function GetInfoData() As ItensRequisicaoEstoqueMobInfo
     Dim objItemInfo As ItensRequisicaoEstoqueMobInfo = New ItensRequisicaoEstoqueMobInfo
     
-    ' On an empty view BOF and EOF are both true and this block is skipped. The caller then
-    ' receives an Info whose fields keep their default values.
-    If Not DefaultView.EOF OrElse Not DefaultView.BOF Then
+    ' With no current row, BOF or EOF is true, as on an empty view, and this block is skipped.
+    ' The caller then receives an Info whose fields keep their default values.
+    If Not DefaultView.EOF AndAlso Not DefaultView.BOF Then
         objItemInfo.[NumReqEst_reitens] = Me.[NumReqEst_reitens]
         objItemInfo.[NumItemReq_reitens] = Me.[NumItemReq_reitens]
         objItemInfo.[EmpresaReqEst_reitens] = Me.[EmpresaReqEst_reitens]
