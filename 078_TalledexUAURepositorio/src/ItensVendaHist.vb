@@ -1466,7 +1466,7 @@ Public Function ColumnNamesCOM() AS ItensVendaHistColumnNames
             If _joinparameter.JoinConditions.ContainsKey(ColumnName) Then
                 condition = _joinparameter.JoinConditions(ColumnName)
             Else
-                condition = new JoinCondition(ColumnName, ColumnParameter, "", WhereParameter.Operand.Equal, false, Nothing, Nothing)
+                condition = new JoinCondition(ColumnName, ColumnParameter, "", Operand, false, Nothing, Nothing)
                 _joinparameter.AddJoinCondition(condition)
             End If
 
