@@ -1362,7 +1362,7 @@ Public MustInherit Class _ModeloNF
 			If _joinparameter.JoinConditions.ContainsKey(columnwithAlias) Then
 				joinCondition = _joinparameter.JoinConditions.Item(columnwithAlias)
 			Else
-				joinCondition = New JoinCondition(columnwithAlias,ColumnParameter,"",WhereParameter.Operand.Igual,False,Nothing,Nothing)
+				joinCondition = New JoinCondition(columnwithAlias,ColumnParameter,"",Operand,False,Nothing,Nothing)
 				_joinparameter.AddJoinCondition(joinCondition)
 			End If
 				
