@@ -959,7 +959,7 @@ Public MustInherit Class _ObraConfigPgtoDebito
 			else
 			
 			Dim _jc as JoinCondition
-			_jc = new JoinCondition(_colName, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+			_jc = new JoinCondition(_colName, ColumnParameter, "", Operand, False, Nothing, Nothing)
 			Me._joinparameter.AddJoinCondition(_jc)
 			
 			return _jc
