@@ -51,6 +51,13 @@ Public Class OcorrenciaEnvioLote
     Return proximoId
   End Function
 
+  Private Function RetornaProximoIDLote(ByVal numLote As Long) As Long
+    Dim parametros As New ListDictionary()
+    parametros.Add(_OcorrenciaEnvioLote.Parameters.NumRecLot_ocEvLt, numLote)
+    Dim strSql As String = "SELECT COALESCE(MAX(NumOcorrencia_ocEvLt), 0) + 1 AS ProximoCodigo FROM OcorrenciaEnvioLote WHERE NumRecLot_ocEvLt = ? "
+    Return LoadSqlRecordset(strSql, parametros).Fields("ProximoCodigo").Value
+  End Function
+
   Public Overloads Sub Insert(ByVal objOcorrenciaEnvioLoteInfo As OcorrenciaEnvioLoteInfo)
     Try
         With objOcorrenciaEnvioLoteInfo
@@ -58,7 +65,7 @@ Public Class OcorrenciaEnvioLote
           ' not yet numbered.
           If .IsColumnNull("NumOcorrencia_ocEvLt") OrElse .NumOcorrencia_ocEvLt = 0 Then
             ' A nonzero number supplied by the caller is kept as given.
-            .NumOcorrencia_ocEvLt = RetornaProximoID(.NumRecLot_ocEvLt)
+            .NumOcorrencia_ocEvLt = RetornaProximoIDLote(.NumRecLot_ocEvLt)
           End If
         End With
         MyBase.Insert(objOcorrenciaEnvioLoteInfo)
