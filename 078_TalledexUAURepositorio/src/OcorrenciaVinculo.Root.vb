@@ -592,7 +592,7 @@ Public MustInherit Class _OcorrenciaVinculo
             If _joinparameter.JoinConditions.ContainsKey(columnName) Then
                 condition = _joinparameter.JoinConditions(columnName)
             Else
-                condition = New JoinCondition(columnName, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                condition = New JoinCondition(columnName, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 _joinparameter.AddJoinCondition(condition)
             End If
 
@@ -1730,9 +1730,9 @@ Public MustInherit Class _OcorrenciaVinculo
 
         Dim objOcorrenciaVinculoInfo As New OcorrenciaVinculoInfo
 
-        ' The block is skipped only when the recordset is both EOF and BOF, which is the empty
-        ' case. Then a blank info object is returned.
-        If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+        ' The block runs only when the cursor is on a row, neither EOF nor BOF. Otherwise a
+        ' blank info object is returned.
+        If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
             objOcorrenciaVinculoInfo.Num_ocv = Me.Num_ocv
             objOcorrenciaVinculoInfo.NumDoc_ocv = Me.NumDoc_ocv
             ' For a null nullable column, the info property is left unassigned, so it keeps
