@@ -1283,7 +1283,7 @@ Public MustInherit Class _OrcaPlanPendenciaSinc
 			If _joinparameter.JoinConditions.ContainsKey(ColumnName) Then
 				join = _joinparameter.JoinConditions(ColumnName)
 			Else
-				join = New JoinCondition(ColumnName, ColumnParameter)
+				join = New JoinCondition(ColumnName, ColumnParameter, Nothing, Operand)
 				_joinparameter.AddJoinCondition(join)
 			End If
 
