@@ -215,16 +215,16 @@ Partial Public Class _PlanVen
 
        #Region "GetInfoData"
 	''' <summary>
-	''' Returns an empty info when no row is loaded.
+	''' Returns an empty info when no row is current.
 	''' </summary>
 	Public Function GetInfoData () As PlanVenInfo
  
            Dim objPlanVenInfo as PlanVenInfo = new PlanVenInfo()
            
            
-           ' "Not EOF OrElse Not BOF" is false only when both flags are set, which ADO does for
-           ' an empty recordset.
-           If Not Me.DefaultView.EOF = True OrElse Not Me.DefaultView.BOF = True Then
+           ' "Not EOF AndAlso Not BOF" is true only when a current record exists; ADO sets both
+           ' flags for an empty recordset and one of them when the cursor is past either end.
+           If Not Me.DefaultView.EOF = True AndAlso Not Me.DefaultView.BOF = True Then
                                
                objPlanVenInfo.Empresa_plv = Me.Empresa_plv            	
                objPlanVenInfo.Obra_plv = Me.Obra_plv            	
