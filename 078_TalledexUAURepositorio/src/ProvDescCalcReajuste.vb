@@ -544,13 +544,13 @@ End Try
 End Sub
 
 ''' <summary>
-''' Copies the current row into a new info. When the set is empty, so both BOF and EOF hold,
-''' the info comes back with nothing set. Null value, quantity or code columns are left
-''' unset on the info.
+''' Copies the current row into a new info. When there is no current row, so BOF or EOF
+''' holds, the info comes back with nothing set. Null value, quantity or code columns are
+''' left unset on the info.
 ''' </summary>
 Public Function GetInfoData() As ProvDescCalcReajusteInfo
 Dim objProvDescCalcReajusteInfo As New ProvDescCalcReajusteInfo()
-If (Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF) Then
+If (Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF) Then
 
 	objProvDescCalcReajusteInfo.CodProvDesc_PDCReaj = Me.CodProvDesc_PDCReaj
 	objProvDescCalcReajusteInfo.NumCapRH_PDCReaj = Me.NumCapRH_PDCReaj
@@ -1217,7 +1217,7 @@ End If
 If _joinparameter.JoinConditions.ContainsKey(key) Then
 	joinConditionCol = _joinparameter.JoinConditions(key)			
 Else
-	joinConditionCol = New JoinCondition(key, ColumnParameter, "", Talledex.UAU.DAL.WhereParameter.Operand.Equal, False, Nothing, Nothing)			
+	joinConditionCol = New JoinCondition(key, ColumnParameter, "", Operand, False, Nothing, Nothing)			
 	_joinparameter.AddJoinCondition(joinConditionCol)
 End If
 
