@@ -2439,8 +2439,8 @@ End Class
 			If _joinparameter.JoinConditions.ContainsKey( ColumnName ) Then
 				condition = _joinparameter.JoinConditions( ColumnName )
 			Else
-				' A condition created here always uses Equal.
-				condition = New Talledex.UAU.DAL.JoinCondition( ColumnName, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+				' A condition created here uses the operand passed in, Equal by default.
+				condition = New Talledex.UAU.DAL.JoinCondition( ColumnName, ColumnParameter, "", Operand, False, Nothing, Nothing)
 				_joinparameter.AddJoinCondition( condition )
 			End If
 
