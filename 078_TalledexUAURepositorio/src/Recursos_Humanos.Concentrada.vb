@@ -385,6 +385,7 @@ Public Class ReceberRecebidaParcelas
         Dim linhasAfetadas As Integer = 50000
         Try
             While linhasAfetadas <> 0
+                Sql.Length = 0
                 ' DELETE with OUTPUT ... INTO removes the rows and inserts them into the
                 ' destination in one statement, so a single batch never leaves a row in both
                 ' tables or in neither. TOP without ORDER BY takes any 50000 rows; that is
