@@ -1645,7 +1645,7 @@ Public MustInherit Class _EstruturaPlanTotal
             If _joinparameter.JoinConditions.ContainsKey(uAlias) Then
                 _JoinCondition = _joinparameter.JoinConditions(uAlias)
             else
-                _JoinCondition = new JoinCondition(uAlias,ColumnParameter,"",DAL.WhereParameter.Operand.Equal,false,Nothing ,Nothing)
+                _JoinCondition = new JoinCondition(uAlias,ColumnParameter,"",Operand,false,Nothing ,Nothing)
                 _joinparameter.AddJoinCondition(_JoinCondition)
             end if
             return _JoinCondition
