@@ -821,9 +821,9 @@ Public MustInherit Class _TaxaBoleto
     ''' </summary>
     Public Function GetInfoData() As TaxaBoletoInfo
         Dim objTaxaBoletoInfo As New TaxaBoletoInfo
-        ' The condition is false only when EOF and BOF are both set, which means an empty
-        ' recordset. In that case a new info object with every field at its default is returned.
-        If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+        ' The condition is false when EOF or BOF is set, which means there is no current row.
+        ' In that case a new info object with every field at its default is returned.
+        If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
             objTaxaBoletoInfo.NumTaxa_Txb = Me.NumTaxa_Txb
 			objTaxaBoletoInfo.Empresa_Txb = Me.Empresa_Txb
 			objTaxaBoletoInfo.ObraVen_Txb = Me.ObraVen_Txb
