@@ -448,7 +448,7 @@ Dim join As JoinCondition
 If _joinparameter.JoinConditions.ContainsKey(parametername) Then
 join = _joinparameter.JoinConditions(parametername)
 Else
-join = New JoinCondition(parametername, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+join = New JoinCondition(parametername, ColumnParameter, "", Operand, False, Nothing, Nothing)
 _joinparameter.AddJoinCondition(join)
 End If
 
@@ -1537,9 +1537,9 @@ End Sub
 
 Public Function GetInfoData() As TerceirosRHInfo
     Dim objTerceirosRHInfo As New TerceirosRHInfo
-    ' EOF and BOF together hold only for an empty set. In that case a blank info object is
-    ' returned instead of reading columns.
-    If Not (Me.DefaultView.EOF AndAlso Me.DefaultView.BOF) Then
+    ' EOF or BOF means there is no current row, as in an empty set. In that case a blank
+    ' info object is returned instead of reading columns.
+    If Not (Me.DefaultView.EOF OrElse Me.DefaultView.BOF) Then
         objTerceirosRHInfo.CodTerc_TerRh = Me.CodTerc_TerRh
         objTerceirosRHInfo.EmpRh_TerRh = Me.EmpRh_TerRh
         objTerceirosRHInfo.Desc_TerRh = Me.Desc_TerRh
