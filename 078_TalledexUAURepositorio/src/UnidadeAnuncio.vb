@@ -1090,7 +1090,7 @@ Public MustInherit Class _UnidadeAnuncio
 			If Me._joinparameter.JoinConditions.ContainsKey(JoinedColumn) Then
 				join = Me._joinparameter.JoinConditions(JoinedColumn)
 			Else
-				join = new JoinCondition(JoinedColumn, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+				join = new JoinCondition(JoinedColumn, ColumnParameter, "", Operand, False, Nothing, Nothing)
 				Me._joinparameter.AddJoinCondition(join)
 			End If
 
