@@ -21,12 +21,11 @@ Public Class Usuarios
     End Sub
 
     Public Function ConsultarUsuariosPorChaves(codigosUsuarios As String) As Usuarios
-        Dim objUsuarios As New Usuarios
         Try
             ' Doubling single quotes keeps the whole argument inside one SQL string literal.
             ' Nothing becomes an empty literal.
             loadDefaultView(String.Format("SELECT * FROM Usuarios WHERE Login_usr IN ('{0}')", String.Join("','", If(codigosUsuarios, String.Empty).Replace("'", "''"))))
-            Return objUsuarios
+            Return Me
 
         Catch ex As Exception
             Throw
