@@ -49,12 +49,16 @@ Public Class VwContab_CalculoRubrica
         ' The WHERE returns no row when the object is missing, so EOF alone means absent.
         Dim rec As _Recordset = ExecuteSql(sql)
 
-        'Verifica se Recordset veio vazio (nada!!!)...
-        If rec.EOF Then
-            Return False
-        Else
-            Return True
-        End If
+        Try
+            'Verifica se Recordset veio vazio (nada!!!)...
+            If rec.EOF Then
+                Return False
+            Else
+                Return True
+            End If
+        Finally
+            rec.Close()
+        End Try
 
     End Function
 
