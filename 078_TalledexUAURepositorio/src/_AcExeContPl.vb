@@ -453,10 +453,10 @@ Public MustInherit Class _AcExeContPl
         ' Rewind followed by Index calls to MoveNext, so Index is zero-based. For example, Index 2
         ' lands on the third row, and 0 or any negative value lands on the first.
         If Index >= Me.RowCount Then
-            ' An Index at or beyond RowCount moves RowCount times from the first row, which places
-            ' the cursor past the last row instead of on it.
+            ' An Index at or beyond RowCount moves RowCount - 1 times from the first row, which
+            ' places the cursor on the last row.
             Me.Rewind()
-            For i As Integer = 0 To Me.RowCount - 1
+            For i As Integer = 0 To Me.RowCount - 2
                 Me.MoveNext()
             Next
         ElseIf (Index <= 0) Then
