@@ -1027,16 +1027,15 @@ Public MustInherit Class _AcServico
 	''' <summary>
 	''' Index is zero-based and clamped at both ends. With five rows, Index 2 rewinds and moves
 	''' twice to the third row, Index 0 or below stays on the first row, and Index 5 or more moves
-	''' five times to past the last row.
+	''' four times to the last row.
 	''' </summary>
 	Public Sub Item(Index As Integer)
 		Dim I As Integer
 
-		' This branch makes RowCount moves from the start, so it ends one step after the last row
-		' rather than on it.
+		' This branch makes RowCount - 1 moves from the start, so it ends on the last row.
 		If Index >= Me.RowCount Then
 			Rewind()
-			For I = 0 To Me.RowCount -1
+			For I = 0 To Me.RowCount -2
 				MoveNext()
 			Next
 		ElseIf Index <= 0 Then
