@@ -1031,7 +1031,7 @@ End Function
 	
 		Dim objAcServicoEstrutInfo As AcServicoEstrutInfo = New AcServicoEstrutInfo()
 		
-		If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF  Then
+		If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF  Then
 			objAcServicoEstrutInfo.Empresa_acest = Me.Empresa_acest
 			objAcServicoEstrutInfo.Obra_acest = Me.Obra_acest
 			objAcServicoEstrutInfo.Item_acest = Me.Item_acest
@@ -2204,7 +2204,7 @@ End Function
 			If Me._joinparameter.JoinConditions.ContainsKey(ColumnName) Then
 				condition = Me._joinparameter.JoinConditions(ColumnName)
 			Else	
-				condition = New JoinCondition(ColumnName, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+				condition = New JoinCondition(ColumnName, ColumnParameter, "", Operand, False, Nothing, Nothing)
 				Me._joinparameter.AddJoinCondition(condition)
 			End If
 		
