@@ -1431,9 +1431,9 @@ End Sub
     Public Function GetInfoData() As AcServicoGeInfo
     
         Dim objAcServicoGeInfo As AcServicoGeInfo = New AcServicoGeInfo()
-        ' An empty recordset has EOF and BOF both true. In that case the Info is returned with
-        ' every property at its default.
-        If (Me.DefaultView.EOF = False OrElse Me.DefaultView.BOF = False) Then
+        ' With no current row, EOF or BOF is true, as in an empty recordset. In that case the
+        ' Info is returned with every property at its default.
+        If (Me.DefaultView.EOF = False AndAlso Me.DefaultView.BOF = False) Then
     
         objAcServicoGeInfo.Empresa_acsg = Me.Empresa_acsg
     
