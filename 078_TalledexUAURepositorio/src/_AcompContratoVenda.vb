@@ -1944,9 +1944,9 @@ Public MustInherit Class _AcompContratoVenda
                 joincond = _joinparameter.JoinConditions(ColumnName)
 
             Else
-                ' A new condition starts with the Equal operand and no table name. The TearOff
+                ' A new condition starts with the given operand and no table name. The TearOff
                 ' properties, by contrast, pass "AcompContratoVenda".
-                joincond = New JoinCondition(ColumnName, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                joincond = New JoinCondition(ColumnName, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 _joinparameter.AddJoinCondition(joincond)
             End If
 
