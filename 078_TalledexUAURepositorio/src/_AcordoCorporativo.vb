@@ -222,11 +222,11 @@ Public MustInherit Class _AcordoCorporativo
     Public Sub Item(ByVal Index As Integer)
         Dim i As Integer
         ' Index is zero-based and clamped. Index <= 0 goes to the first row. Index >= RowCount
-        ' makes RowCount moves, one more than needed to reach the last row. Example: with 3 rows,
-        ' Item(1) moves once to the second row, and Item(7) moves three times.
+        ' makes RowCount - 1 moves, to the last row. Example: with 3 rows,
+        ' Item(1) moves once to the second row, and Item(7) moves twice to the third row.
         If Index >= Me.RowCount Then
             Me.Rewind()
-            For i = 0 To Me.RowCount - 1
+            For i = 0 To Me.RowCount - 2
                 Me.MoveNext()
             Next
         ElseIf Index <= 0 Then
