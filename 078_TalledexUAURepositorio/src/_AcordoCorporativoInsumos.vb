@@ -2303,7 +2303,7 @@ Public MustInherit Class _AcordoCorporativoInsumos
 			End Sub
 			
 			''' <summary>
-			''' Adds an equality join condition, or returns the existing one with the same name, so
+			''' Adds a join condition with the given operand, or returns the existing one with the same name, so
 			''' repeated calls do not duplicate conditions.
 			''' </summary>
 			Public Function AddJoinCondition(ByVal FromJoinClause As JoinClause, 
@@ -2326,7 +2326,7 @@ Public MustInherit Class _AcordoCorporativoInsumos
 				If Me._joinparameter.JoinConditions.ContainsKey(name) Then
 					condition = Me._joinparameter.JoinConditions.Item(name)
 				Else
-					condition = New JoinCondition(name, ColumnParameter,"", WhereParameter.Operand.Equal, False,Nothing, Nothing)
+					condition = New JoinCondition(name, ColumnParameter,"", Operand, False,Nothing, Nothing)
 					Me._joinparameter.AddJoinCondition(condition)
 				End If
 				Return condition
