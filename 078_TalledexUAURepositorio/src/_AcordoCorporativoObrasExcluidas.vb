@@ -948,9 +948,9 @@ Public MustInherit Class _AcordoCorporativoObrasExcluidas
     Public Function GetInfoData() As AcordoCorporativoObrasExcluidasInfo
         Dim objAcordoCorporativoObrasExcluidasInfo As AcordoCorporativoObrasExcluidasInfo
         objAcordoCorporativoObrasExcluidasInfo = New AcordoCorporativoObrasExcluidasInfo()
-        ' Fields are copied unless the view is at both BOF and EOF, which in ADO means no rows. In
-        ' that case the returned info keeps its defaults.
-        If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+        ' Fields are copied only when the view is on a current record, at neither BOF nor EOF.
+        ' Otherwise the returned info keeps its defaults.
+        If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
             objAcordoCorporativoObrasExcluidasInfo.NumAc_acoe = Me.NumAc_acoe
             objAcordoCorporativoObrasExcluidasInfo.Obra_acoe = Me.Obra_acoe
             objAcordoCorporativoObrasExcluidasInfo.Empresa_acoe = Me.Empresa_acoe
@@ -1002,7 +1002,7 @@ Public MustInherit Class _AcordoCorporativoObrasExcluidas
             If _joinparameter.JoinConditions.ContainsKey(fromColumn) Then
                 jc = _joinparameter.JoinConditions(fromColumn)
             Else
-                jc = New JoinCondition(fromColumn, ColumnParameter, "", Talledex.UAU.DAL.WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                jc = New JoinCondition(fromColumn, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 _joinparameter.AddJoinCondition(jc)
             End If
 
