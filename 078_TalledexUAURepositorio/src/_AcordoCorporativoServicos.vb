@@ -1905,15 +1905,15 @@ Public MustInherit Class _AcordoCorporativoServicos
     End Sub
 
     ''' <summary>
-    ''' Returns a new info. It is left empty when the recordset has no rows.
+    ''' Returns a new info. It is left empty when the recordset has no current row.
     ''' </summary>
     Public Function GetInfoData() As AcordoCorporativoServicosInfo
 
         Dim objAcordoCorporativoServicosInfo As New AcordoCorporativoServicosInfo
         
-        ' The copy is skipped only when the cursor is at both EOF and BOF, which means an empty
-        ' recordset. In every other case the current row's values are read.
-        If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+        ' The copy is skipped when the cursor is at EOF or BOF, which means there is no current
+        ' row. In every other case the current row's values are read.
+        If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
           objAcordoCorporativoServicosInfo.Num_acs = Num_acs
           objAcordoCorporativoServicosInfo.NumAc_acs = NumAc_acs
           objAcordoCorporativoServicosInfo.CodServ_acs = CodServ_acs
