@@ -617,7 +617,7 @@ Public MustInherit Class _AcordoListaPrecoReferencia
             If _joinparameter.JoinConditions.ContainsKey(_condcol) Then
                 _joinCond = _joinparameter.JoinConditions(_condcol)
             Else
-                _joinCond = New JoinCondition(_condcol, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                _joinCond = New JoinCondition(_condcol, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 _joinparameter.AddJoinCondition(_joinCond)
             End If
 
