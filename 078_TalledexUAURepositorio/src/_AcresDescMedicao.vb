@@ -1277,13 +1277,13 @@ Public MustInherit Class _AcresDescMedicao
     End Sub
 
     ''' <summary>
-    ''' Copies the current row into a new info object. An empty recordset has both BOF and EOF set,
-    ''' and then an info object with no values set is returned.
+    ''' Copies the current row into a new info object. With no current row, BOF or EOF is set, as
+    ''' in an empty recordset, and then an info object with no values set is returned.
     ''' </summary>
     Public Function GetInfoData() As AcresDescMedicaoInfo
         Dim objAcresDescMedicaoInfo As AcresDescMedicaoInfo = New AcresDescMedicaoInfo()
 
-        If Not CType(Me.DefaultView, RecordsetClass).EOF OrElse Not CType(Me.DefaultView, RecordsetClass).BOF Then
+        If Not CType(Me.DefaultView, RecordsetClass).EOF AndAlso Not CType(Me.DefaultView, RecordsetClass).BOF Then
             objAcresDescMedicaoInfo.Empresa_Acd = Empresa_Acd
             objAcresDescMedicaoInfo.Contrato_Acd = Contrato_Acd
             objAcresDescMedicaoInfo.CodMed_Acd = CodMed_Acd
