@@ -1573,7 +1573,7 @@ Dim newJoin As JoinCondition
 If (Me._joinparameter.JoinConditions.ContainsKey(FromColumnName)) Then
 	newJoin = Me._joinparameter.JoinConditions(FromColumnName)
 Else
-	newJoin = New JoinCondition(FromColumnName, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+	newJoin = New JoinCondition(FromColumnName, ColumnParameter, "", Operand, False, Nothing, Nothing)
 	Me._joinparameter.AddJoinCondition(newJoin)
 End If
 
