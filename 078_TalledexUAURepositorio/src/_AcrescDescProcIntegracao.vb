@@ -767,9 +767,9 @@ Public MustInherit Class _AcrescDescProcIntegracao
     ''' </summary>
     Public Function GetInfoData() As AcrescDescProcIntegracaoInfo
         Dim objAcrescDescProcIntegracaoInfo As New AcrescDescProcIntegracaoInfo()
-        ' The condition is false only when the recordset is both BOF and EOF, that is, when it has
-        ' no rows. In that case an empty object is returned with none of its fields set.
-        If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+        ' The condition is false when the recordset is at BOF or EOF, that is, when there is no
+        ' current row. In that case an empty object is returned with none of its fields set.
+        If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
             objAcrescDescProcIntegracaoInfo.Empresa_acd = Empresa_acd
             objAcrescDescProcIntegracaoInfo.Obra_acd = Obra_acd
             objAcrescDescProcIntegracaoInfo.NumProc_acd = NumProc_acd
@@ -1491,7 +1491,7 @@ Public MustInherit Class _AcrescDescProcIntegracao
             If Me._joinparameter.JoinConditions.ContainsKey(ColumnString) Then
                 AddJoinCondition = Me._joinparameter.JoinConditions(ColumnString)
             Else
-                AddJoinCondition = New Talledex.UAU.DAL.JoinCondition(ColumnString, ColumnParameter, "", Talledex.UAU.DAL.WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                AddJoinCondition = New Talledex.UAU.DAL.JoinCondition(ColumnString, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 Me._joinparameter.AddJoinCondition(AddJoinCondition)
             End If
         End Function
