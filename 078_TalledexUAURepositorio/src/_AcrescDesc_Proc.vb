@@ -1965,7 +1965,7 @@ Public MustInherit Class _AcrescDesc_Proc
             If _joinparameter.JoinConditions.ContainsKey(ColumnName) Then
                 JoinCondition_obj = _joinparameter.JoinConditions(ColumnName)
             Else
-                JoinCondition_obj = New JoinCondition(ColumnName, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                JoinCondition_obj = New JoinCondition(ColumnName, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 _joinparameter.AddJoinCondition(JoinCondition_obj)
             End If
 
