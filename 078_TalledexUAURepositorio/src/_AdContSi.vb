@@ -2544,14 +2544,14 @@ Public MustInherit Class _AdContSi
 #Region "Pega a informação do Banco com o DataReader"
 	
 	''' <summary>
-	''' Copies the current row into a new info object. An empty view, at both BOF and EOF, returns
-	''' the object with its default values.
+	''' Copies the current row into a new info object. A view with no current row, at BOF or EOF,
+	''' returns the object with its default values.
 	''' </summary>
 	Public Function GetInfoData() As AdContSiInfo
 
 		Dim objAdContSiInfo As New AdContSiInfo()
 
-		If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then 
+		If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then 
 
 			objAdContSiInfo.Empresa_AdSi = Me.Empresa_AdSi 
 			objAdContSiInfo.Obra_AdSi = Me.Obra_AdSi 
