@@ -2562,9 +2562,10 @@ Public MustInherit Class _AdContSiMed
 
 		Dim objAdContSiMedInfo as new AdContSiMedInfo()
 
-		' An empty recordset has both BOF and EOF true, so this block is skipped. The caller
-		' then gets an info object holding only default values, with no error raised.
-		If Me.DefaultView.EOF = False OrElse Me.DefaultView.BOF = False Then
+		' With no current row, BOF or EOF is true, as in an empty recordset, so this block is
+		' skipped. The caller then gets an info object holding only default values, with no
+		' error raised.
+		If Me.DefaultView.EOF = False AndAlso Me.DefaultView.BOF = False Then
 
 			objAdContSiMedInfo.Empresa_AdSiMed = Empresa_AdSiMed
 			objAdContSiMedInfo.Obra_AdSiMed = Obra_AdSiMed
