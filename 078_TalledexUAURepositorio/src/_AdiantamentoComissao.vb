@@ -453,8 +453,8 @@ Public MustInherit Class _AdiantamentoComissao
 			If Index >= MyBase.RowCount Then
 				'Synchronizes with the last row of the datasource 
 				MyBase.Rewind()
-				' Steps RowCount times from the first row, which is as far as the loop can go.
-				For i As Integer = 0 To MyBase.RowCount - 1
+				' Steps RowCount - 1 times from the first row, which lands on the last row.
+				For i As Integer = 0 To MyBase.RowCount - 2
 					MyBase.MoveNext()
 				Next i
 			ElseIf Index <= 0 Then
@@ -1428,7 +1428,7 @@ Public Class JoinClause
 
 			jc = Me._joinparameter.JoinConditions(JoinColumnName)
 		Else
-			jc = New JoinCondition(JoinColumnName, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+			jc = New JoinCondition(JoinColumnName, ColumnParameter, "", Operand, False, Nothing, Nothing)
 			_joinparameter.AddJoinCondition(jc)
 
 		End If
