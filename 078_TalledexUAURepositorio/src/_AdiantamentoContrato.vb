@@ -1429,7 +1429,7 @@ Public MustInherit Class _AdiantamentoContrato
                 _joinCond = Me._joinparameter.JoinConditions(strFromJC)
             Else
             
-                _joinCond = New JoinCondition(strFromJC, ColumnParameter ,"", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                _joinCond = New JoinCondition(strFromJC, ColumnParameter ,"", Operand, False, Nothing, Nothing)
             
                 Me._joinparameter.AddJoinCondition(_joinCond)
             end if
