@@ -92,7 +92,7 @@ Partial Public MustInherit Class _AdiantamentoQuinz
 			Else
 				' Unlike the tear-off properties, no table name is passed in the last argument
 				' here.
-				jc = new JoinCondition(columnName, ColumnParameter, "", WhereParameter.Operand.Equal, false, Nothing, Nothing)
+				jc = new JoinCondition(columnName, ColumnParameter, "", Operand, false, Nothing, Nothing)
 				_joinparameter.AddJoinCondition(jc)
 			End If
 
