@@ -999,7 +999,7 @@ Public MustInherit Class _AdicTempoServ
 			If _joinparameter.JoinConditions.ContainsKey(strColumnName) Then
 				condition = _joinparameter.JoinConditions(strColumnName)		
 			Else
-				condition = New DAL.JoinCondition(strColumnName, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+				condition = New DAL.JoinCondition(strColumnName, ColumnParameter, "", Operand, False, Nothing, Nothing)
 				_joinparameter.AddJoinCondition(condition)
 			End If
 
