@@ -1529,7 +1529,7 @@ Public Overridable Property s_Empresa_Aditivo As String
 		 If _joinparameter.JoinConditions.ContainsKey(ColumnName) Then
 			condicao = _joinparameter.JoinConditions(ColumnName)
 		 Else
-			condicao = New Talledex.UAU.DAL.JoinCondition(ColumnName, ColumnParameter, "", Talledex.UAU.DAL.WhereParameter.Operand.Equal, False, Nothing, Nothing)
+			condicao = New Talledex.UAU.DAL.JoinCondition(ColumnName, ColumnParameter, "", Operand, False, Nothing, Nothing)
 			_joinparameter.AddJoinCondition(condicao)
 		 End If
 
@@ -1881,9 +1881,9 @@ End Sub
 
   Public Function GetInfoData() As AditivoContratoInfo
 	Dim objAditivoContratoInfo As New AditivoContratoInfo() 
-	' Values are copied unless the view is both EOF and BOF. That is the empty-rowset case, where
-	' the returned info keeps its default values.
-	If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+	' Values are copied only when the view is neither EOF nor BOF. Otherwise no row is current,
+	' and the returned info keeps its default values.
+	If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
 
 		objAditivoContratoInfo.Empresa_Aditivo = Me.Empresa_Aditivo
 		objAditivoContratoInfo.Contrato_Aditivo = Me.Contrato_Aditivo
