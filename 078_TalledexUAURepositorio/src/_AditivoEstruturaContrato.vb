@@ -1542,7 +1542,7 @@ Public MustInherit Class _AditivoEstruturaContrato
 				jc = New DAL.JoinCondition( _
 								Key, _
 								ColumnParameter, _
-								String.Empty, UAU.DAL.WhereParameter.Operand.Equal, False, Nothing, Nothing)
+								String.Empty, Operand, False, Nothing, Nothing)
 				Me._joinparameter.AddJoinCondition(jc)
 			End If
 
