@@ -2113,16 +2113,16 @@ Public MustInherit Class _AditivoItensContrato
     End Sub
 
 	''' <summary>
-	''' Copies the current row into a new info object. On an empty set no field of the info is
-	''' assigned, and it is returned as constructed.
+	''' Copies the current row into a new info object. With no current row no field of the info
+	''' is assigned, and it is returned as constructed.
 	''' </summary>
 	Public Function GetInfoData() As AditivoItensContratoInfo
 
 		Dim objAditivoItensContratoInfo As New AditivoItensContratoInfo()
 
-		' The copy runs unless EOF and BOF are both set, which is the case for an empty set. A
-		' cursor after the last row of a non-empty set still enters this branch.
-		If Not CType(Me.DefaultView, RecordsetClass).EOF OrElse Not CType(Me.DefaultView, RecordsetClass).BOF Then
+		' The copy runs only when neither EOF nor BOF is set. An empty set, or a cursor after
+		' the last row of a non-empty set, skips this branch.
+		If Not CType(Me.DefaultView, RecordsetClass).EOF AndAlso Not CType(Me.DefaultView, RecordsetClass).BOF Then
 			
 			objAditivoItensContratoInfo.Empresa_ItensAd = Me.Empresa_ItensAd
 			objAditivoItensContratoInfo.Contrato_ItensAd = Me.Contrato_ItensAd
@@ -2242,9 +2242,9 @@ Public MustInherit Class _AditivoItensContrato
 			If _joinparameter.JoinConditions.ContainsKey(strColumn) Then
 	 			returnValue = _joinparameter.JoinConditions(strColumn)
 			Else
-				' New conditions are created with Equal and no table name, unlike the tear-off
-				' ones.
-				returnValue = New JoinCondition(strColumn, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+				' New conditions are created with the given operand and no table name, unlike the
+				' tear-off ones.
+				returnValue = New JoinCondition(strColumn, ColumnParameter, "", Operand, False, Nothing, Nothing)
 				_joinparameter.AddJoinCondition(returnValue)
 			End IF
 	
