@@ -948,14 +948,14 @@ Public MustInherit Class _Adquirentes
     ''' <summary>
     ''' This moves the cursor to the zero-based row Index by rewinding and stepping forward. With
     ''' RowCount 3 and Index 2 it makes two moves and lands on the third row. With Index 3 or more
-    ''' it makes three moves from the first row, one more than reaching the last row needs. Zero or
+    ''' it makes two moves from the first row and lands on the last row. Zero or
     ''' negative stays on the first row.
     ''' </summary>
     Public Sub Item(ByVal Index As Integer)
         Dim n As Integer
         If Index >= RowCount Then
             Rewind()
-            For n = 0 To RowCount - 1
+            For n = 0 To RowCount - 2
                 MoveNext()
             Next
         ElseIf Index <= 0 Then
@@ -1057,7 +1057,7 @@ Public MustInherit Class _Adquirentes
             If Me._joinparameter.JoinConditions.ContainsKey(ParameterName) Then
                 joinCondition = Me._joinparameter.JoinConditions(ParameterName)
             Else
-                joinCondition = New JoinCondition(ParameterName, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                joinCondition = New JoinCondition(ParameterName, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 Me._joinparameter.AddJoinCondition(joinCondition)
             End If
 
