@@ -624,13 +624,13 @@ Public MustInherit Class _AgrupRelacionamento
 	End Sub	
 
 	''' <summary>
-	''' When the view is empty (both BOF and EOF), a new info comes back with default values: 0
-	''' keys, Nothing user and the default date.
+	''' When the view has no current row (BOF or EOF), a new info comes back with default values:
+	''' 0 keys, Nothing user and the default date.
 	''' </summary>
 	Public Function GetInfoData() As AgrupRelacionamentoInfo
 		
 		Dim objAgrupRelacionamentoInfo as New AgrupRelacionamentoInfo
-		If ((Me.DefaultView.EOF = False) OrElse (Me.DefaultView.BOF = False)) Then
+		If ((Me.DefaultView.EOF = False) AndAlso (Me.DefaultView.BOF = False)) Then
 
 			objAgrupRelacionamentoInfo.NumRlc_agr = Me.NumRlc_agr
 			objAgrupRelacionamentoInfo.NumGrlc_agr = Me.NumGrlc_agr
@@ -786,7 +786,7 @@ Public MustInherit Class _AgrupRelacionamento
 			If (Me._joinparameter.JoinConditions.ContainsKey(tableColumnName)) Then
 				newJoinCondition = Me._joinparameter.JoinConditions(tableColumnName)
 			Else
-				newJoinCondition = New JoinCondition(tableColumnName, ColumnParameter, "", WhereParameter.Operand.Equal , False, Nothing, Nothing)
+				newJoinCondition = New JoinCondition(tableColumnName, ColumnParameter, "", Operand, False, Nothing, Nothing)
 				Me._joinparameter.AddJoinCondition(newJoinCondition)
 			End If
 			
