@@ -1529,7 +1529,7 @@ Public MustInherit Class _AjusteApuracaoICMSNotasFiscaisEnt
 				j = Me._joinparameter.JoinConditions(sleft)
 			Else
 
-				j = New JoinCondition(sleft, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+				j = New JoinCondition(sleft, ColumnParameter, "", Operand, False, Nothing, Nothing)
 				Me._joinparameter.AddJoinCondition(j)
 			End If
 			
