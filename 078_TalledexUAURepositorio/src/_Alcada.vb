@@ -1364,10 +1364,10 @@ Public MustInherit Class _Alcada
 
 		Dim objAlcadaInfo As AlcadaInfo = New AlcadaInfo()
 
-		' The test is true unless the view is both EOF and BOF, which is the state of an empty
-		' result. In that case an info with nothing set is returned. Null columns are left unset
+		' The test is true only when the view is on a row, neither EOF nor BOF, which also
+		' excludes an empty result. Otherwise an info with nothing set is returned. Null columns are left unset
 		' on the info, so the info's own null state matches the row.
-		If (Not (DefaultView.EOF AndAlso DefaultView.BOF())) Then
+		If (Not (DefaultView.EOF OrElse DefaultView.BOF())) Then
 
 			objAlcadaInfo.Empresa_alc = Empresa_alc
 			objAlcadaInfo.Login_alc = Login_alc
@@ -1448,7 +1448,7 @@ Public MustInherit Class _Alcada
 				return Me._joinparameter.JoinConditions.Item(ColumnName)
 			End If
 			
-			Dim JoinCondition As New JoinCondition (ColumnName, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+			Dim JoinCondition As New JoinCondition (ColumnName, ColumnParameter, "", Operand, False, Nothing, Nothing)
 			Me._joinparameter.AddJoinCondition(JoinCondition)
 			
 			return JoinCondition
