@@ -778,7 +778,7 @@ Public MustInherit Class _AmbTrabalhoGeral
 			if Me._joinparameter.JoinConditions.ContainsKey(key) then
 				jc = Me._joinparameter.JoinConditions(key)
 			Else
-				jc = New JoinCondition(key, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+				jc = New JoinCondition(key, ColumnParameter, "", Operand, False, Nothing, Nothing)
 				Me._joinparameter.AddJoinCondition( jc)
 			end if
 			
@@ -1030,9 +1030,9 @@ Public MustInherit Class _AmbTrabalhoGeral
 	Public Function GetInfoData() As AmbTrabalhoGeralInfo
 	
 		Dim objAmbTrabalhoGeralInfo as AmbTrabalhoGeralInfo = new AmbTrabalhoGeralInfo()
-        ' The fields are copied unless the view is at both BOF and EOF, as with an empty set. In
-        ' that case the returned info keeps its default values.
-        If Not DefaultView.EOF OrElse Not DefaultView.BOF Then
+        ' The fields are copied only when the view is at neither BOF nor EOF. Otherwise, as with
+        ' an empty set, the returned info keeps its default values.
+        If Not DefaultView.EOF AndAlso Not DefaultView.BOF Then
 		
 			
 			objAmbTrabalhoGeralInfo.CodAmbTr_ambTraGer = Me.CodAmbTr_ambTraGer
