@@ -608,7 +608,7 @@ Public Class JoinClause
 			If _joinparameter.JoinConditions.ContainsKey(JoinColumnName) Then
 				join = _joinparameter.JoinConditions(JoinColumnName)
 			Else
-				join = new JoinCondition(JoinColumnName, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+				join = new JoinCondition(JoinColumnName, ColumnParameter, "", Operand, False, Nothing, Nothing)
 				_joinparameter.AddJoinCondition(join)
 			End If
 
