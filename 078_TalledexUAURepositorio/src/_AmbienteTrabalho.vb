@@ -643,7 +643,7 @@ Public MustInherit Class _AmbienteTrabalho
             If Me._joinparameter.JoinConditions.ContainsKey(ColumnName) Then
                 _joinConditionAdded = Me._joinparameter.JoinConditions(ColumnName)
             Else
-                _joinConditionAdded = New JoinCondition(ColumnName, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                _joinConditionAdded = New JoinCondition(ColumnName, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 Me._joinparameter.AddJoinCondition(_joinConditionAdded)
 
             End If
