@@ -679,8 +679,8 @@ Public MustInherit Class _Anuncio
             If (Me._joinparameter.JoinConditions.ContainsKey(selectedcolumn)) Then
                 jc = Me._joinparameter.JoinConditions(selectedcolumn)
             Else
-                ' New conditions created here always use Equal.
-                jc = New JoinCondition(selectedcolumn, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                ' New conditions created here use the given operand.
+                jc = New JoinCondition(selectedcolumn, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 Me._joinparameter.AddJoinCondition(jc)
             End If
             Return jc
@@ -1555,9 +1555,9 @@ Public MustInherit Class _Anuncio
     Public Function GetInfoData() As AnuncioInfo
         Dim objAnuncioInfo As New AnuncioInfo
 
-        ' An info with default values comes back only when both BOF and EOF are set, which in
-        ' ADO means the view has no rows.
-        If Me.DefaultView.EOF = False OrElse Me.DefaultView.BOF = False Then
+        ' An info with default values comes back when BOF or EOF is set, which in ADO means
+        ' there is no current row.
+        If Me.DefaultView.EOF = False AndAlso Me.DefaultView.BOF = False Then
             objAnuncioInfo.Num_anu = Me.Num_anu
             objAnuncioInfo.CodDvg_anu = Me.CodDvg_anu
             objAnuncioInfo.UsrCad_anu = Me.UsrCad_anu
