@@ -2214,9 +2214,9 @@ End Sub
 Public Overloads Function GetInfoData() as AplicacaoInfo
 	Dim objAplicacaoInfo As AplicacaoInfo = New AplicacaoInfo()
  
-	' The condition fails only when EOF and BOF are both true, as on an empty view. In that case
-	' an info object holding default values is returned.
-	If Not Me.DefaultView.EOF OrElse Not Me.DefaultView.BOF Then
+	' The condition fails when EOF or BOF is true, as on an empty view or past the last row. In
+	' that case an info object holding default values is returned.
+	If Not Me.DefaultView.EOF AndAlso Not Me.DefaultView.BOF Then
 			' Campo Primary Key da tabela = Empresa_apl
 		objAplicacaoInfo.Empresa_apl = Me.Empresa_apl
 		
