@@ -1119,7 +1119,7 @@ Public MustInherit Class _AplicacaoInsumoPisCofins
             If _joinparameter.JoinConditions.ContainsKey(name) Then
                 joinCondition = _joinparameter.JoinConditions(name)
             Else
-                joinCondition = New JoinCondition(name, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                joinCondition = New JoinCondition(name, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 _joinparameter.AddJoinCondition(joinCondition)
             End If
 
