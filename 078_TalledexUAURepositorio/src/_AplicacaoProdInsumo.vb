@@ -2786,7 +2786,7 @@ Public MustInherit Class _AplicacaoProdInsumo : Inherits SqlClientEntity
             If (_joinparameter.JoinConditions.ContainsKey(ColumnName)) Then
                 JC = _joinparameter.JoinConditions.Item(ColumnName)
             Else
-                JC = New JoinCondition(ColumnName, ColumnParameter, "", WhereParameter.Operand.Equal, False, Nothing, Nothing)
+                JC = New JoinCondition(ColumnName, ColumnParameter, "", Operand, False, Nothing, Nothing)
                 _joinparameter.AddJoinCondition(JC)
             End If
 
