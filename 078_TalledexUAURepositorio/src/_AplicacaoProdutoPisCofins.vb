@@ -1343,7 +1343,7 @@ Public MustInherit Class _AplicacaoProdutoPisCofins
                 source_column,
                 ColumnParameter,
                 "",
-                WhereParameter.Operand.Equal,
+                Operand,
                 False,
                 Nothing,
                 Nothing
