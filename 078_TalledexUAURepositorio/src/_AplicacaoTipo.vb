@@ -489,7 +489,7 @@ Public MustInherit Class _AplicacaoTipo
 		
 		' When both EOF and BOF are true, as on an empty set, the returned info has every field
 		' left as Nothing.
-		if not Me.DefaultView.EOF OrElse not Me.DefaultView.BOF  then
+		if not Me.DefaultView.EOF AndAlso not Me.DefaultView.BOF  then
 			objAplicacaoTipoInfo.CodTipoApl_aplt = Me.CodTipoApl_aplt
 			objAplicacaoTipoInfo.Descr_aplt = Me.Descr_aplt
 			objAplicacaoTipoInfo.CodMovAplic_aplt = Me.CodMovAplic_aplt
@@ -953,7 +953,7 @@ Public MustInherit Class _AplicacaoTipo
 			If Me._joinparameter.JoinConditions.ContainsKey(ColumnCampo) Then
 				m = Me._joinparameter.JoinConditions(ColumnCampo)
 			Else
-				m = New JoinCondition(ColumnCampo, ColumnParameter, String.Empty, WhereParameter.Operand.Equal, False, Nothing, Nothing)
+				m = New JoinCondition(ColumnCampo, ColumnParameter, String.Empty, Operand, False, Nothing, Nothing)
 				Me._joinparameter.AddJoinCondition(m)
 			End If
 			Return m
